@@ -4,6 +4,8 @@ Imports System.Collections.generic
 Imports System.Windows.Forms
 Imports Unique.Utilities.Search
 Imports Unique.DTO.Table
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
+Imports View = Unique.CAIRS.Common.Schema.View
 
 Public NotInheritable Class SwitchFeatureConvert
     '''<summary>

@@ -43,7 +43,7 @@ Public Class AccountManagementControl
         LoadAccountData(recordGuid)
         Return True
     End Function
-    Public Sub SetException(ByVal ex As System.Exception) Implements IStandardDataForm.SetException
+    Public Sub SetException(ByVal ex As System.Exception)
         grdEquipmentAndServiceAccountHistory.LoadException = ex
     End Sub
 

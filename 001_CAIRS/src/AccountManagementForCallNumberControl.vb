@@ -2,6 +2,7 @@ Imports Unique.Utilities
 Imports System.Linq
 Imports Unique.CAIRS.Common.Helpers.DTOBasic
 Imports Unique.CAIRS.Common.Helpers.Table
+Imports Generic = System.Collections.Generic
 Public Class AccountManagementForCallNumberControl
     Implements IStandardDataForm
     Implements Unique.Utilities.BaseClass.IWaitConfigCustom
@@ -13,7 +14,7 @@ Public Class AccountManagementForCallNumberControl
     ''' </summary>
     Public Property SkipLoadIndicator() As Boolean Implements Unique.Utilities.BaseClass.IWaitConfigCustom.SkipLoadIndicator
 
-    Public Sub TurnOnWait() Implements Unique.Utilities.BaseClass.IWaitConfig.TurnOnWait
+    Public Sub TurnOnWait() Implements Unique.Utilities.BaseClass.IWaitConfigCustom.TurnOnWait
 
         If Me.SkipLoadIndicator Then Exit Sub
 
@@ -21,7 +22,7 @@ Public Class AccountManagementForCallNumberControl
 
     End Sub
 
-    Public Sub TurnOffWait() Implements Unique.Utilities.BaseClass.IWaitConfig.TurnOffWait
+    Public Sub TurnOffWait() Implements Unique.Utilities.BaseClass.IWaitConfigCustom.TurnOffWait
 
         Me.grdCallNumberAccountHistory.TurnOffWait()
 
@@ -143,13 +144,13 @@ Public Class AccountManagementForCallNumberControl
         Return True
     End Function
 
-    Public Function SetPrimaryOption(ByVal showPrimaryOption As Boolean) As Boolean Implements CAIRS.IStandardDataForm.SetPrimaryOption
+    Public Function SetPrimaryOption(ByVal showPrimaryOption As Boolean) As Boolean
         Me.chkDefaultFromPrimaryNumber.Visible = showPrimaryOption
     End Function
 
     Private m_SiteGUID As Guid = Guid.Empty
 
-    Public Function SetSiteGUID(ByVal siteGUID As System.Guid) As Boolean Implements CAIRS.IStandardDataForm.SetSiteGUID
+    Public Function SetSiteGUID(ByVal siteGUID As System.Guid) As Boolean
         Me.m_SiteGUID = siteGUID
     End Function
     Public Function SaveData() As Boolean Implements CAIRS.IStandardDataForm.SaveData
@@ -763,7 +764,7 @@ Public Class AccountManagementForCallNumberControl
     ''' <summary>
     ''' Without changes, no validation runs and True is returned.
     ''' </summary>
-    Public Function ValidateData() As Boolean Implements CAIRS.IStandardDataForm.ValidateData
+    Public Function ValidateData() As Boolean
         If HasChanges = False Then Return True
 
 

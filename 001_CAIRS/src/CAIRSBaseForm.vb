@@ -15,6 +15,17 @@ Public Class CAIRSBaseForm
         End Using
     End Function
 
+    ''' <summary>
+    ''' Raised when data the form shows was saved or changed (sender: the form whose data changed),
+    ''' so the forms that show related data can reload.
+    ''' </summary>
+    Public Event FormDataUpdated(ByVal sender As Object)
+
+    ''' <summary>Tells the forms listening to FormDataUpdated that the data of sender changed.</summary>
+    Protected Sub RaiseFormDataUpdatedEvent(ByVal sender As Object)
+        RaiseEvent FormDataUpdated(sender)
+    End Sub
+
     Public Sub SaveFormPosition()
         Using manager As New ControlUtilities.Storage.FormPosition.FormPositionManager
             manager.SaveFormPosition(Me)

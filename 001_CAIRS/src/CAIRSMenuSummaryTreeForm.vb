@@ -172,7 +172,7 @@ Public Class CAIRSMenuSummaryTreeForm
     ''' <param name="listActionKey"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Protected Overridable Function CreateTreeController_DetermineListAction(ByVal listActionKey As String) As String
+    Protected Overrides Function CreateTreeController_DetermineListAction(ByVal listActionKey As String) As String
 
 
         ' The first view is chosen only once, on the first load; later loads keep the last chosen
@@ -254,14 +254,14 @@ Public Class CAIRSMenuSummaryTreeForm
         End If
     End Sub
 
-    Public Overridable ReadOnly Property ListActionForDetail() As String
+    Public Overrides ReadOnly Property ListActionForDetail() As String
         Get
             'The list action for the details can be the same for all kinds of views. This cannot be changed for all views, it is only when the view is a summary.
             Return m_Settings.ActionItems.List.Key
         End Get
     End Property
 
-    Public Overridable Function ViewGroupRelatedColumn(ByVal viewGroupName As String) As String
+    Public Overrides Function ViewGroupRelatedColumn(ByVal viewGroupName As String) As String
 
         ' For the custom view, the grid's current group-by column keys replace the view name.
         If HasCustomGroupByView AndAlso viewGroupName = CustomGroupByViewName Then
@@ -370,7 +370,7 @@ Public Class CAIRSMenuSummaryTreeForm
     End Sub
 
 
-    Protected Overridable Sub LoadTreeData_SetCustomGrouping(ByVal treeController As UniqueGridTreeController)
+    Protected Overrides Sub LoadTreeData_SetCustomGrouping(ByVal treeController As UniqueGridTreeController)
         If Not HasCustomGroupByView Then
             Exit Sub
         End If
@@ -401,7 +401,7 @@ Public Class CAIRSMenuSummaryTreeForm
         Return True
     End Function
 
-    Public Overridable Sub LoadTreeData_AddGroupByFieldKey(ByVal customSearch As List(Of Unique.Utilities.UniqueModelStateItem))
+    Public Overrides Sub LoadTreeData_AddGroupByFieldKey(ByVal customSearch As List(Of Unique.Utilities.UniqueModelStateItem))
         ' Only summary views send Summary_GroupByField, with the same value that
         ' CreateTreeControllerChildBands puts on the child band.
         If IsViewASummary(m_lastViewLoaded) Then
@@ -424,7 +424,7 @@ Public Class CAIRSMenuSummaryTreeForm
     ''' </summary>
     ''' <param name="customSearch"></param>
     ''' <remarks></remarks>
-    Protected Overridable Sub LoadTreeData_AddModelStateKeysForParentAndChildBand(ByVal customSearch As List(Of UniqueModelStateItem))
+    Protected Overrides Sub LoadTreeData_AddModelStateKeysForParentAndChildBand(ByVal customSearch As List(Of UniqueModelStateItem))
 
     End Sub
 

@@ -14,6 +14,8 @@ Imports Unique.DTO.Table
 Imports CAIRS.CAIRSConfiguration
 Imports Microsoft.SqlServer.MessageBox
 Imports Schema = Unique.CAIRS.Common.Schema
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
+Imports Switch = Unique.DTO.Table.Switch
 
 
 Partial Public Class ConfiguredSet

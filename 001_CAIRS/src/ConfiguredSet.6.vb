@@ -9,6 +9,7 @@ Imports System.Collections.Generic
 Imports System.Linq
 Imports DTO = Unique.DTO
 Imports Schema = Unique.CAIRS.Common.Schema
+Imports View = Unique.CAIRS.Common.Schema.View
 
 Partial Public Class ConfiguredSet
     Implements IDisposable

@@ -28,6 +28,7 @@ Imports Unique.CAIRS.CoreBusiness.AutomaticCallDistribution
 Imports Unique.CAIRS.CoreBusiness.AutomaticCallDistribution.DeviceProperties
 Imports Unique.CAIRS.CoreBusiness.DirectoryListing
 Imports Unique.DTO.Table.Switch
+Imports SetMain = Unique.CAIRS.Common.Helpers.SetDevice.SetMain
 
 Partial Public Class ConfiguredSet
     Implements IDisposable

@@ -1,6 +1,7 @@
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.DTO.Table
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 
 ''' <summary>
 ''' CS1000 set in the ECF configuration. Which fields are shown depends on SetTypeCategory, and

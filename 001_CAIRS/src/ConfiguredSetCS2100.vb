@@ -1,5 +1,6 @@
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.DTO.Table
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 
 ''' <summary>
 ''' CS2100 set built on the SL100 behaviour. It adds directory line fields for ISDN and DSS1 sets
@@ -76,7 +77,7 @@ Public Class ConfiguredSetCS2100MultilineHunt
 #Region "Multiline Hunting for CS2100, iSCS1000, iSCS700 and iSCS200"
     Private _mlhg As MultilineHuntManagement
 
-    Public ReadOnly Property MLHG() As MultilineHuntManagement
+    Public ReadOnly Property MLHG() As MultilineHuntManagement Implements IMultilineHunt.MLHG
         Get
             Return _mlhg
         End Get
@@ -86,7 +87,7 @@ Public Class ConfiguredSetCS2100MultilineHunt
     ''' Called from the Guid constructor. The serialization constructor leaves MLHG Nothing, so
     ''' LoadMLHG must run before Save, Delete, HasChanges or HasErrors.
     ''' </summary>
-    Public Sub LoadMLHG()
+    Public Sub LoadMLHG() Implements IMultilineHunt.LoadMLHG
         _mlhg = New MultilineHuntManagement(Me, 0)
     End Sub
 #End Region
@@ -150,7 +151,7 @@ Public Class ConfiguredSetCS2100MultilineHunt
         Return True
     End Function
 
-    Public Sub ConvertToMLHG()
+    Public Sub ConvertToMLHG() Implements IMultilineHunt.ConvertToMLHG
         MLHG.ConvertTo()
     End Sub
     ''' <summary>

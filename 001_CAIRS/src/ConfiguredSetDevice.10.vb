@@ -14,6 +14,7 @@ Imports Unique.CAIRS.Core.Business
 Imports System.Reflection
 Imports Unique.CAIRS.Common.Schema.Wopr
 Imports Unique.CAIRS.Common.Schema.View
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 
 Partial Public Class ConfiguredSetDevice
     Implements IDisposable

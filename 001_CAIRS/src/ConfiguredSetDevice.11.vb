@@ -17,6 +17,7 @@ Imports Unique.CAIRS.Common.Schema.WopSchema
 Imports System.Collections.Specialized
 Imports System.Threading
 Imports C = Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice
+Imports Switch = Unique.DTO.Table.Switch
 
 Partial Public Class ConfiguredSetDevice
 

@@ -10,11 +10,10 @@ Imports Unique.CAIRS.Public.Common
 Imports Unique.CAIRS.Core.Business
 Imports Unique.CAIRS.DAO
 Imports UICommon.ManageConfiguredSets
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 
 Partial Public Class ConfiguredSetDevice
     Implements IDisposable
-
-    <EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> Protected _switchType As Unique.DTO.Table.Switch.SwitchType
 
     Private Sub LoadDeviceCompleted(sender As Object, e As ModelState)
         Try

@@ -11,6 +11,7 @@ Imports Unique.CAIRS.Common.Schema.DirectoryListingNumber
 Imports ZenleMex.UpdatableDataLayer
 Imports Unique.Utilities
 Imports UIC = Unique.Cairs
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 Partial Public Class ConfiguredSetDevice
     Implements IDisposable
 

@@ -25,25 +25,6 @@ Partial Public Class ConfiguredSetDevice
 #End Region
 
 #Region "Feature Key Map"
-    ''' <summary>
-    ''' Handlers run in the order they were added. A handler added twice runs twice, and Remove
-    ''' drops one copy. Adding or removing a handler for this event while it is being raised makes
-    ''' the List enumeration throw.
-    ''' </summary>
-    Public Custom Event FeatureKeyMapChanged As System.EventHandler
-        AddHandler(ByVal value As System.EventHandler)
-            _featureKeyMapChangedHandlers.Add(value)
-        End AddHandler
-        RemoveHandler(ByVal value As System.EventHandler)
-            _featureKeyMapChangedHandlers.Remove(value)
-        End RemoveHandler
-        RaiseEvent(ByVal sender As Object, ByVal e As System.EventArgs)
-            For Each handler As System.EventHandler In _featureKeyMapChangedHandlers
-                handler.Invoke(sender, e)
-            Next
-        End RaiseEvent
-    End Event
-
     Private Sub LoadFeatureKeyMapCompleted(ByVal s As Object, ByVal e As ModelState)
         UpdateAsyncProcessesRunning(-1)
         If Me.disposedValue = True Then Exit Sub

@@ -3,6 +3,7 @@ Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.DTO.Table
 Imports Unique.Utilities
 Imports SchemaView = Unique.CAIRS.Common.Schema.View
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 
 ''' <summary>
 ''' EWSD set. Most switch-specific behaviour is handed to EWSDManagement. Button 2 either mirrors

@@ -4,6 +4,7 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.Utilities
 Imports Infragistics.Win.UltraWinGrid
+Imports SetTypeButton = Unique.DTO.Table.SetTypeButton
 
 ''' <summary>
 ''' SL100 configured set. A number change on a primary appearance is copied to its dependent

@@ -7,7 +7,7 @@ Imports Unique.CoreBase
 Public Class EquipmentOrServicesControl
     Implements IStandardDataForm, IWaitConfigCustom
 
-    Public Property SkipLoadIndicator As Boolean Implements IWaitConfigCustom.SkipIndicator
+    Public Property SkipLoadIndicator As Boolean Implements IWaitConfigCustom.SkipLoadIndicator
 
     Public Sub TurnOnWait() Implements IWaitConfigCustom.TurnOnWait
         ' Only showing the indicator is skipped. TurnOffWait always runs.
@@ -39,7 +39,7 @@ Public Class EquipmentOrServicesControl
     End Sub
 
 
-    Public ReadOnly Property HasChanges() As Boolean Implements CAIRS.iChildData.HasChanges
+    Public ReadOnly Property HasChanges() As Boolean Implements IStandardDataForm.HasChanges
         Get
             If Me.IsDisposed Then Return False
             Return EquipmentHasChanges()
@@ -58,15 +58,15 @@ Public Class EquipmentOrServicesControl
 
     Private m_frmMain As UIHelper.AssignedEquipment.IRelatedInfo
 
-    Public Function LoadData(ByVal recordGuid As System.Guid) As Boolean Implements CAIRS.iChildData.LoadData
+    Public Function LoadData(ByVal recordGuid As System.Guid) As Boolean Implements IStandardDataForm.LoadData
         ResetBeforeLoad()
         LoadEquipmentList(recordGuid)
         Return True
     End Function
-    Public Function SaveData() As Boolean Implements CAIRS.iChildData.SaveData
+    Public Function SaveData() As Boolean Implements IStandardDataForm.SaveData
         Return SaveEquipmentData()
     End Function
-    Public Sub SetException(ByVal ex As Exception) Implements CAIRS.iChildData.SetException
+    Public Sub SetException(ByVal ex As Exception)
         Me.grdEquipmentAndServices.LoadException = ex
     End Sub
 
@@ -401,7 +401,7 @@ Public Class EquipmentOrServicesControl
         Return bResult
     End Function
 
-    Public Function ValidateData() As Boolean Implements iChildData.ValidateData
+    Public Function ValidateData() As Boolean
         ' The manager throws on validation failures, which are shown to the user and reported as
         ' False.
         If Not Me.HasChanges Then Return True

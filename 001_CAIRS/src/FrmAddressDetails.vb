@@ -8,7 +8,7 @@ Public Class FrmAddressDetails
     Inherits CAIRSPopupForm
 
     Private m_modState As ModelState
-    Private m_schAddress As New Address
+    Private m_schAddress As New Schema.Address
 
 #Region "Constructors"
     ''' <summary>

@@ -7,6 +7,7 @@ Imports System.Data
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common.Actions
 Imports Unique.CAIRS.ClientFacade
+Imports CAIRS.ControlUtilities.Generic
 
 Public Class FrmAlternateReportSelectionDialog
 

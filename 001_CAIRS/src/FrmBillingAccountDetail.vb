@@ -5,6 +5,7 @@ Imports Unique.CAIRS.Common.ExportBase
 Imports Unique.DTO.Table
 Imports Unique.CoreBase.ActionBase
 Imports Unique.CoreBase.Forms.Dialogs
+Imports Unique.CAIRS
 
 Public Class FrmBillingAccountDetail
     Inherits CAIRS.FrmGenericEditDetails
@@ -212,7 +213,7 @@ Public Class FrmBillingAccountDetail
         WinController.TransferControlAsync(objModel, AddressOf Me.LoadFundedProgramRelatedDataCompleted)
     End Sub
 
-    Private Sub LoadFundedProgramRelatedDataCompleted(sender As Object, modelLoad As ModelState)
+    Private Sub LoadFundedProgramRelatedDataCompleted(sender As Object, modelLoad As Unique.Utilities.ModelState)
         Me.amcFundedProgram.Initialize(modelLoad, 0, Nothing)
     End Sub
 

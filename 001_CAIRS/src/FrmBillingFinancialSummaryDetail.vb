@@ -127,7 +127,7 @@ Class FrmBillingFinancialSummaryDetail
         End If
 
     End Sub
-    Private Function SiteSearchGroup(ByVal dtSiteAssoc As DataTable) As Search.Group
+    Private Function SiteSearchGroup(ByVal dtSiteAssoc As DataTable) As Unique.Utilities.Search.Group
         ' OR group with one item per associated site, so a row matches if its site is any of them.
         ' The caller ANDs this with the date group.
         Dim grpSearchSites As New Search.Group(SearchOperator.[OR])

@@ -16,6 +16,7 @@ Imports Unique.CAIRS.Common.ExportBase
 Imports CAIRS.ControlUtilities.ProgressManager
 Imports CAIRS.ControlUtilities.Export
 Imports Microsoft.SqlServer.MessageBox
+Imports UFSummaryProject = Unique.CAIRS.Common.Actions.UFSummaryProject
 
 
 ''' <summary>
@@ -46,14 +47,14 @@ Public Class FrmBillingFinancialSummaryMain
 #End Region
 
 #Region "Constructors"
-    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As DeleteRecordDelegate)
+    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
         MyBase.New(p_callBack, New UFSummaryProject(), GetSettings(displayOption), deleteFunction)
         m_actions = New UFSummaryProject
 
         InitializeComponent()
     End Sub
 
-    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As DeleteRecordDelegate, ByVal p_subscriberGUID As Guid)
+    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate, ByVal p_subscriberGUID As Guid)
         MyBase.New(p_callBack, New UFSummaryProject(), GetSettings(displayOption), deleteFunction)
 
         InitializeComponent()

@@ -18,6 +18,7 @@ Imports CAIRS.ControlUtilities.GridColumnComboBox
 Imports CAIRS.ControlUtilities.BillingPeriodAggregate
 Imports Unique.Utilities.XMLMod
 Imports Microsoft.SqlServer.MessageBox
+Imports BillingPeriodAggregate = Unique.CAIRS.Common.Schema.BillingPeriodAggregate
 
 Public Class FrmBillingRunDetail
     Inherits FrmGenericEditDetails

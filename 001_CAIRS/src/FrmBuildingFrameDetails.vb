@@ -30,7 +30,7 @@ Public Class FrmBuildingFrameDetails
     ''' Calling this again builds a new controller. Because the field is WithEvents, the row-added
     ''' and double-click handlers move to the new controller.
     ''' </summary>
-    Public Function LoadData(ByVal buildingGuid As Guid) As Boolean
+    Public Function LoadData(ByVal buildingGuid As Guid) As Boolean Implements IStandardDataForm.LoadData
         ' Stored first, because AfterRowAdded uses it to stamp new frame and usage rows.
         m_buildingGuid = buildingGuid
 

@@ -72,7 +72,7 @@ Partial Public Class FrmCallPickupGroupList
     ''' This overload lets the caller choose whether Go is visible. The parameterless override
     ''' always passes False.
     ''' </summary>
-    Protected Function CreateNewEditForm(ByVal newRecord As Boolean) As FrmGenericEditMain
+    Protected Overloads Function CreateNewEditForm(ByVal newRecord As Boolean) As FrmGenericEditMain
         Return New FrmCallPickupGroupMain(AddressOf Me.CallBack, AddressOf Me.ExecuteDeleteRecord, newRecord)
     End Function
 #End Region

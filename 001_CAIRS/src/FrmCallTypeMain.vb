@@ -1,5 +1,5 @@
 Imports CAIRS.FrmGenericEditDetails
-Imports CAIRS.FrmGenericEditMain.Callback
+Imports CAIRS.FrmGenericEditMain
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Actions
 

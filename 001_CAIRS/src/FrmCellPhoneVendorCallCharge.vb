@@ -50,7 +50,7 @@ Public Class FrmCellPhoneVendorCallCharge
     ''' recordGuid is not used; this reloads both grids for m_currentPhoneNumber and skips the
     ''' same-number check in LoadForm.
     ''' </summary>
-    Public Function LoadData(ByVal recordGuid As System.Guid) As Boolean Implements Display.Interfaces.IStandardReadOnlyDataForm.LoadData
+    Public Function LoadData(ByVal recordGuid As System.Guid) As Boolean Implements IStandardReadOnlyDataForm.LoadData
         LoadFormAsync()
         Return True
     End Function

@@ -23,8 +23,6 @@ Partial Class FrmConfSetDetailsNew
             Return CType(MdiParent, FrmSetManagementNew)
         End Get
     End Property
-    Private Property ButtonCosCosNameCorCorNameSync As CosCosNameCorCorNameSynchronization
-    Private Property DeviceCosCosNameCorCorNameSync As CosCosNameCorCorNameSynchronization
 
     Private Sub FacilitiesConnectivityControl1_BeforePortChanged(sender As Object, e As FacilitiesConnectivityControl.BeforePortChangedEventArgs)
         Dim portName As String = String.Empty

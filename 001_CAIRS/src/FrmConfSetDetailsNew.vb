@@ -121,16 +121,6 @@ Partial Public Class FrmConfSetDetailsNew
 #Region "Variables Related To Call Number Synchronization"
 
 #Region "Public Variables"
-    ''' <summary>
-    ''' This is buttons Synchroniztion object
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property ButtonCosCosNameCorCorNameSync As CosCosNameCorCorNameSynchronization
-    ''' <summary>
-    ''' This is Devices Synchroniztion object
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property DeviceCosCosNameCorCorNameSync As CosCosNameCorCorNameSynchronization
 #End Region
 #End Region
 

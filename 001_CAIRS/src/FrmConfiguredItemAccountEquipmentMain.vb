@@ -6,6 +6,8 @@ Imports CAIRS.UIHelper
 Imports Unique.CoreBase.Root
 Imports Unique.CAIRS.Common.Utilities
 Imports BilledAssignmentTable = Unique.DTO.Table.BilledAssignment
+Imports BillingAccount = Unique.CAIRS.Common.Schema.BillingAccount
+Imports BilledAssignment = Unique.CAIRS.Common.Schema.BilledAssignment
 
 ''' <summary>
 ''' Edit screen for one billed assignment. It adds a toolbar action that opens the record the

@@ -3,6 +3,7 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.Utilities.Search
 Imports Unique.Utilities
 Imports Unique.CoreBase.ActionBase
+Imports BillingAccount = Unique.CAIRS.Common.Schema.BillingAccount
 
 ''' <summary>
 ''' Menu list of assigned accounts, optionally limited to one billing account type.

@@ -2,6 +2,7 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.Utilities.Numbers
 Imports System.Windows.Forms
 Imports Unique.Utilities
+Imports View = Unique.CAIRS.Common.Schema.View
 
 ''' <summary>
 ''' Dialog for adding, changing or deleting a connection group's path range. Open it only through

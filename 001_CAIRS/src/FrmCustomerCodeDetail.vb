@@ -6,6 +6,7 @@ Imports Unique.CAIRS.WPF
 Imports Unique.CAIRS.ClientFacade
 Imports Unique.CoreBase.ActionBase
 Imports Unique.CAIRS.Cairs
+Imports BilledAssignment = Unique.CAIRS.Common.Schema.BilledAssignment
 
 Public Class FrmCustomerCodeDetail
     Inherits FrmGenericEditDetails

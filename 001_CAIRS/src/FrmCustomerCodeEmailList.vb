@@ -3,8 +3,8 @@ Imports Unique.DTO.Table
 Imports Unique.CoreBase.ActionBase
 Imports System.Windows.Forms
 Imports Unique.CAIRS.Common
-Imports Unique.CAIRS.ControlUtilities.Generic
-Imports Unique.CAIRS.ControlUtilities.GridTreeController
+Imports CAIRS.ControlUtilities.Generic
+Imports CAIRS.ControlUtilities.GridTreeController
 
 Public Class FrmCustomerCodeEmailList
     Inherits FrmGenericListDetails

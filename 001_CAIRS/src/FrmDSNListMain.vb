@@ -108,7 +108,7 @@ Public Class FrmDSNListMain
     ''' Each click opens a new generic list window titled with the caption; windows already open are
     ''' not reused.
     ''' </summary>
-    Private Sub ShowPickListEditor(actionClass As IActionBasic, caption As String)
+    Private Sub ShowPickListEditor(actionClass As Unique.CoreBase.ActionBase.IActionBasic, caption As String)
         Dim actionSet As UniqueActionSet = New UniqueActionSet(actionClass, caption)
         Dim tools As ToolHelper = New ToolHelper(caption)
         Dim frmListMain As FrmGenericListMain = New FrmGenericListMain(tools, actionSet)

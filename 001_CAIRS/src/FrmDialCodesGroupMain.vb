@@ -17,7 +17,7 @@ Public Class FrmDialCodesGroupMain : Inherits FrmGenericEditMain
     ''' Dial codes has no properties in the data dictionary and no specializations.
     ''' Simply constructs the BO and passes it onto its parent.
     ''' </summary>
-    Public Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal displayOption As Long, ByVal deleteFunction As DeleteRecordDelegate, Optional ByVal limitByDisplayOption As Boolean = False)
+    Public Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate, Optional ByVal limitByDisplayOption As Boolean = False)
 
         MyBase.New(p_callBack, New Unique.CAIRS.Common.Actions.BillingAccount, GetSettings(displayOption, limitByDisplayOption), deleteFunction)
 

@@ -129,7 +129,7 @@ Public Class FrmDigitsToAddMenu
     End Sub
 #End Region
 #Region "Related Action Info"
-    Public Shared Function RelatedActions() As IActionSecurityGroup
+    Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Dim ourGroup As IActionSecurityGroup
         ourGroup = New Common.Actions.ActionSecurityGroup(New Common.Actions.UCE_DigitsToAdd)
         Return ourGroup

@@ -6,7 +6,7 @@ Imports Unique.Utilities.Menu
 Public Class FrmEquipmentAndServicesMain
     Inherits FrmGenericEditMain
 
-    Public Sub New(p_callBack As Callback, deleteFunction As DeleteRecordDelegate, e As NewCAIRSMenuFormEventArgs, selectedCostType As Guid)
+    Public Sub New(p_callBack As Callback, deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate, e As NewCAIRSMenuFormEventArgs, selectedCostType As Guid)
         MyBase.New(p_callBack, New EquipmentServiceMain, GetSettings(e), deleteFunction)
         InitializeComponent()
         m_menuItem = e.MenuItem

@@ -138,7 +138,7 @@ Public Class FrmGenericListMain
                 Case DialogResult.Yes
                     'Save changes before closing
                     'If the save fails for any reason then cancel the close
-                    If SaveAll() = False Then
+                    If SaveAll(False) = False Then
                         e.Cancel = True
                     End If
 
@@ -183,7 +183,7 @@ Public Class FrmGenericListMain
 
         Select Case saveChanges
             Case DialogResult.Yes
-                If SaveAll() Then
+                If SaveAll(False) Then
                     'If save succeeds, continue refreshing
                     Return RefreshForm_ReloadData()
                 Else
@@ -226,7 +226,7 @@ Public Class FrmGenericListMain
     ''' The callback runs even when nothing needed saving, because SaveStandardDataForm returns True
     ''' in that case. Close raises FormClosing again.
     ''' </summary>
-    Protected Overridable Function SaveAll(Optional ByVal closeAfterSave As Boolean = False) As Boolean
+    Protected Overridable Function SaveAll(ByVal closeAfterSave As Boolean) As Boolean
         If SaveStandardDataForm(m_frmList) = True Then
             'when we save all, also update the history list
             SaveAll_CallbackAfterSave()
@@ -408,7 +408,7 @@ Public Class FrmGenericListMain
                     SaveAll(True)
 
                 Case "SaveNoClose"
-                    SaveAll()
+                    SaveAll(False)
 
                 Case "Delete"
                     Delete()

@@ -7,7 +7,7 @@ Imports Unique.CAIRS.Core.Business
 Public Class FrmHardwareMenu
     Inherits CAIRSMenuTreeForm
 
-    Public Sub New(ByVal e As Unique.Utilities.ApplicationForms.NewCAIRSMenuFormEventArgs)
+    Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
         ' GetSettings is Shared because it runs as a constructor argument, before this instance
         ' exists.
         MyBase.New(GetSettings, e)

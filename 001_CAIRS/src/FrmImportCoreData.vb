@@ -21,6 +21,7 @@ Imports Unique.Utilities
 Imports Unique.Utilities.Menu
 Imports Unique.Meta
 Imports CAIRS.Actions
+Imports SetType = Unique.CAIRS.Common.Schema.SetType
 
 
 Public Class FrmImportCoreData

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmImportedMetadataMain
-    Inherits Unique.CAIRS.WPF.FrmGenericEditMain
+    Inherits FrmGenericEditMain
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

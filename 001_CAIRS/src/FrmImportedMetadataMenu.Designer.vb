@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmImportedMetadataMenu
-    Inherits Unique.CAIRS.WPF.CAIRSMenuTreeForm
+    Inherits CAIRSMenuTreeForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

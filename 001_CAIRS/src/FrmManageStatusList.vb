@@ -6,6 +6,7 @@ Imports Unique.CoreBase
 Imports Unique.Base
 Imports Unique.CoreBase.Display
 Imports Unique.CoreBase.Schema
+Imports Unique.CAIRS
 
 ''' <summary>
 ''' List of account status change requests; double-clicking a row opens it in FrmManageStatusMain.

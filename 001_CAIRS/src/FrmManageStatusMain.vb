@@ -1,5 +1,6 @@
 Imports Unique.CoreBase
 Imports Unique.CAIRS.Common
+Imports Unique.CAIRS
 
 Public Class FrmManageStatusMain
     Inherits FrmGenericEditMain

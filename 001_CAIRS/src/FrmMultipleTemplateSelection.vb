@@ -184,7 +184,7 @@ Public Class FrmMultipleTemplateSelection
     Private Sub btnSelectTemplate_Click(sender As Object, e As EventArgs) Handles btnSelectTemplate.Click
         Dim template = GetSelectedItem(cboTemplateSelection.SelectedItem)
         If template Is Nothing Then
-            ShowMessage("Please select an item before proceeding.", MsgBoxStyle.OkOnly, Nothing)
+            DisplayMessage.ShowMessage("Please select an item before proceeding.", MsgBoxStyle.OkOnly, Nothing)
             Return
         End If
 

@@ -94,18 +94,18 @@ Public Class FrmNumberPlanAvailableNumbers
     m_childBandNumbers.BandCaption = "Available Numbers"
     ' These parent columns tie each child row set to its range; the range GUID is passed under the
     ' name "GUID".
-    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(NumberPlanRangeOverview.Fields.dir_num_range_guid.ToString, "GUID"))
-    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(NumberPlanRangeOverview.Fields.number_range.ToString))
-    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(NumberPlanRangeOverview.Fields.range_type.ToString))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.dir_num_range_guid.ToString, "GUID"))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.number_range.ToString))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.range_type.ToString))
 
     Return treeController
   End Function
   Protected Overrides Function LoadList_AfterDataLoaded() As Boolean
-    Me.m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(NumberPlanListing.Fields.number))
+    Me.m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(Schema.NumberPlanListing.Fields.number))
     ' Start and end numbers sit in the range band and the number column in the child band, so each
     ' is looked up in its own band.
-    Me.m_helper.ApplyMaskToGridCol(Me.GridColInRange(NumberPlanRangeOverview.Fields.start_number), True)
-    Me.m_helper.ApplyMaskToGridCol(Me.GridColInRange(NumberPlanRangeOverview.Fields.end_number), True)
+    Me.m_helper.ApplyMaskToGridCol(Me.GridColInRange(Schema.NumberPlanRangeOverview.Fields.start_number), True)
+    Me.m_helper.ApplyMaskToGridCol(Me.GridColInRange(Schema.NumberPlanRangeOverview.Fields.end_number), True)
 
     Return MyBase.LoadList_AfterDataLoaded()
   End Function
@@ -121,12 +121,12 @@ Public Class FrmNumberPlanAvailableNumbers
       Return Me.m_childBandNumbers.GridBand
     End Get
   End Property
-  Private ReadOnly Property GridColInNumbers(ByVal whichField As NumberPlanListing.Fields) As Infragistics.Win.UltraWinGrid.UltraGridColumn
+  Private ReadOnly Property GridColInNumbers(ByVal whichField As Schema.NumberPlanListing.Fields) As Infragistics.Win.UltraWinGrid.UltraGridColumn
     Get
       Return Me.GridNumberBand.Columns.Item(whichField.ToString)
     End Get
   End Property
-  Private ReadOnly Property GridColInRange(ByVal whichField As NumberPlanRangeOverview.Fields) As Infragistics.Win.UltraWinGrid.UltraGridColumn
+  Private ReadOnly Property GridColInRange(ByVal whichField As Schema.NumberPlanRangeOverview.Fields) As Infragistics.Win.UltraWinGrid.UltraGridColumn
     Get
       Return Me.GridRangeBand.Columns.Item(whichField.ToString)
     End Get

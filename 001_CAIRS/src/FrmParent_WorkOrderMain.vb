@@ -1117,7 +1117,7 @@ Public Class FrmParent_WorkOrderMain
             DetailForm.SendWorkOrderTo(userGUID, userName, workCenterGUID, NBMsg)
 
             Dim str As String = "Work Assigned to " & userName & " at Work Center " & WorkCenterName & ControlChars.NewLine & NBMsg
-            DetailForm.WorkOrderClass.LogWorkOrderActivity(str, WorkOrderActivity.LogSource.SendTo)
+            DetailForm.WorkOrderClass.LogWorkOrderActivity(str, DTO.Table.WorkOrderActivity.LogSource.SendTo)
 
             DetailForm.SaveWorkOrder()
         End If
@@ -1135,7 +1135,7 @@ Public Class FrmParent_WorkOrderMain
             DetailForm.SendWorkOrderTo(userGUID, userName, workCenterGUID, NBMsg)
 
             Dim str As String = "Work Sent to " & userName & " at Work Center " & WorkCenterName & ControlChars.NewLine & NBMsg
-            DetailForm.WorkOrderClass.LogWorkOrderActivity(str, WorkOrderActivity.LogSource.SendTo)
+            DetailForm.WorkOrderClass.LogWorkOrderActivity(str, DTO.Table.WorkOrderActivity.LogSource.SendTo)
 
             DetailForm.SaveWorkOrder()
         End If
@@ -1159,7 +1159,7 @@ Public Class FrmParent_WorkOrderMain
             DetailForm.SendWorkOrderTo(userGUID, userName, workCenterGUID, NBMsg)
 
             Dim str As String = "Work Sent Back to " & userName & " at Work Center " & WorkCenterName & ControlChars.NewLine & NBMsg
-            DetailForm.WorkOrderClass.LogWorkOrderActivity(str, WorkOrderActivity.LogSource.ReturnTo)
+            DetailForm.WorkOrderClass.LogWorkOrderActivity(str, DTO.Table.WorkOrderActivity.LogSource.ReturnTo)
 
             ' Unlike Send To and Assign To, this path does not call SaveWorkOrder; the move
             ' back is left to MoveWorkOrderBack.

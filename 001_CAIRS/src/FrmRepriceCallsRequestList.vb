@@ -21,7 +21,7 @@ Public Class FrmRepriceCallsRequestList
         InitForm()
 
     End Sub
-    Public Overrides Function NewRecordManager() As Unique.CAIRS.Common.Display.CAIRSMenuActionHelper
+    Public Overrides Function NewRecordManager() As CAIRSMenuActionHelper
 
         Return New CAIRSMenuActionHelper
 

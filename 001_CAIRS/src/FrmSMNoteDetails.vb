@@ -83,7 +83,7 @@ Public Class FrmSMNoteDetails
             m_reloadNotes.Invoke()
             Me.Close()
         Else
-            Unique.Utilities.DisplayMessage.Show("There was an error saving the Subscriber Note.",
+            DisplayMessage.Show("There was an error saving the Subscriber Note.",
                                               Application.ProductName,
                                               MessageBoxButtons.OK,
                                               MessageBoxIcon.Error)

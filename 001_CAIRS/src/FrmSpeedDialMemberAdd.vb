@@ -9,13 +9,13 @@ Public Class FrmSpeedDialMemberAdd
         AddModifyControl1.Initialize(setRecord, filteredView, setRecord.Tables.IndexOf(Schema.SpeedDialGroupMember.TblName))
 
         ' The pattern allows only two-digit index entries from 20 through 49.
-        AddModifyControl1.TheGrid.Rows.Band.Columns(Schema.SpeedDialGroupMember.Fields.SpeedDialIndex.ToString).RegexPattern = "[2-4][0-9]"
+        AddModifyControl1.TheGrid.Rows.Band.Columns(Schema.SpeedDialGroupMember.Fields.Position.ToString).RegexPattern = "[2-4][0-9]"
         ' An out-of-range starting index falls back to 20, so a last number of 50 or 0 starts at
         ' 20.
         If lastNumber > 49 OrElse lastNumber < 20 Then
             lastNumber = 20
         End If
-        AddModifyControl1.TheGrid.Rows(0).Cells(Schema.SpeedDialGroupMember.Fields.SpeedDialIndex.ToString).SetValue(lastNumber, True)
+        AddModifyControl1.TheGrid.Rows(0).Cells(Schema.SpeedDialGroupMember.Fields.Position.ToString).SetValue(lastNumber, True)
         ' Add any initialization after the InitializeComponent() call.
 
     End Sub

@@ -11,7 +11,7 @@ Public Class FrmSwitchConvert
 
         m_SwitchList = dt
         For Each row As DataRow In dt.Rows
-            cbxSwitchList.Items.Add(row(Schema.Switch.Fields.SwitchDescription.ToString))
+            cbxSwitchList.Items.Add(row(Schema.Switch.Fields.Description.ToString))
         Next
 
     End Sub
@@ -28,9 +28,9 @@ Public Class FrmSwitchConvert
 
         ' Single quotes are doubled for the Select filter. The lookup is by description, so with
         ' duplicate descriptions the first matching row wins.
-        Dim rows As DataRow() = m_SwitchList.Select(String.Format("{0}='{1}'", Schema.Switch.Fields.SwitchDescription.ToString, cbxSwitchList.Text.Trim.Replace("'", "''")))
-        m_NewSwitchGuid = CType(rows(0)(Schema.Switch.Fields.SwitchGuid.ToString), System.Guid)
-        m_NewSwitchType = CType(rows(0)(Schema.Switch.Fields.SwitchTypeId.ToString), Unique.DTO.Table.Switch.SwitchType)
+        Dim rows As DataRow() = m_SwitchList.Select(String.Format("{0}='{1}'", Schema.Switch.Fields.Description.ToString, cbxSwitchList.Text.Trim.Replace("'", "''")))
+        m_NewSwitchGuid = CType(rows(0)(Schema.Switch.Fields.GUID.ToString), System.Guid)
+        m_NewSwitchType = CType(rows(0)(Schema.Switch.Fields.Switch_Type.ToString), Unique.DTO.Table.Switch.SwitchType)
 
     End Sub
 

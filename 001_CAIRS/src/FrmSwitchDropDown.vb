@@ -54,7 +54,7 @@ Public Class FrmSwitchDropDown
             dt = ds.Tables(New Unique.CAIRS.Common.Schema.View.SwitchList().ViewName)
             ' pick out the available switches and put in the list
             cmbSwitches.DataSource = dt
-            cmbSwitches.DisplayMember = Unique.CAIRS.Common.Schema.Switch.Fields.SwitchName.ToString
+            cmbSwitches.DisplayMember = Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Name.ToString
             ' Runs right after binding, because it walks the combo's Items to find and select the
             ' starting switch.
             SelectSwitch(m_switchGuid)
@@ -103,7 +103,7 @@ Public Class FrmSwitchDropDown
 
         Dim result As Integer
         ' Converted implicitly to Integer, so the column must hold a numeric value.
-        result = drv(Unique.CAIRS.Common.Schema.Switch.Fields.SwitchType.ToString)
+        result = drv(Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Type.ToString)
         Return result
 
     End Function

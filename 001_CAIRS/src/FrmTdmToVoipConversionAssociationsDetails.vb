@@ -84,7 +84,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
         End If
     End Sub
 
-    Private Sub HandleStatusChange() Handles m_SpreadSheetForm.PropertyChanged
+    Private Sub HandleStatusChange() Handles m_SpreadSheetForm.PropertyChangedEvent
         UpdateSpreadsheetStatus()
     End Sub
 

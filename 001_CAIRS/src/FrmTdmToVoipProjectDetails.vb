@@ -221,7 +221,7 @@ Public Class FrmTdmToVoipProjectDetails
         ' LinkTransferObjectsForSingleSync.
         m_ToSwitchType = GetToSwitchType()
         Dim newPassword As String = String.Empty
-        If m_ToSwitchType = Switch.SwitchType.Cisco_As5300_Vacp Then
+        If m_ToSwitchType = Unique.DTO.Table.Switch.SwitchType.Cisco_As5300_Vacp Then
             m_NewBuildPasswordRequired = CheckForNewRecordsInSelectedItemsList(conversionList)
             If m_NewBuildPasswordRequired Then
                 If FrmAs5300DefaultPassword.ShowDialog = DialogResult.OK Then
@@ -245,11 +245,11 @@ Public Class FrmTdmToVoipProjectDetails
         Return rVal
     End Function
 
-    Private Function GetToSwitchType() As Switch.SwitchType
+    Private Function GetToSwitchType() As Unique.DTO.Table.Switch.SwitchType
         Dim ms As New ModelState("TdmToVoipConversionBulk.LIST.GetVoipSwitchType")
         ms.HashTable("SwitchGUID") = ToSwitchGuid()
         WinController.TransferControl(ms)
-        Return DirectCast(ms.HashTable("SwitchType"), Switch.SwitchType)
+        Return DirectCast(ms.HashTable("SwitchType"), Unique.DTO.Table.Switch.SwitchType)
     End Function
 
 
@@ -262,16 +262,16 @@ Public Class FrmTdmToVoipProjectDetails
 
 #Region "Show single Record Conversion Preview"
 
-    Private Property m_ToSwitchType As Switch.SwitchType
+    Private Property m_ToSwitchType As Unique.DTO.Table.Switch.SwitchType
 
     Private Sub ShowSingleRecordConversionPreview(transferObj As KeyValuePair(Of Guid, TdmToVoipBase))
 
         Dim frm As FrmGenericEditMain
         Select Case m_ToSwitchType
-            Case Switch.SwitchType.Cisco_Ios
+            Case Unique.DTO.Table.Switch.SwitchType.Cisco_Ios
                 frm = New FrmCiscoPhoneMain(AddressOf FinishedWithVoIpBuild, 0, AddressOf ExecuteDeleteVoIpRecord)
                 frm.TdmToVoipDetails = CType(transferObj.Value, TdmToCisco)
-            Case Switch.SwitchType.Cisco_As5300_Vacp
+            Case Unique.DTO.Table.Switch.SwitchType.Cisco_As5300_Vacp
                 frm = New FrmAS5300Main(AddressOf FinishedWithVoIpBuild, 0, AddressOf ExecuteDeleteVoIpRecord)
                 frm.TdmToVoipDetails = CType(transferObj.Value, TdmToAs5300)
             Case Else
@@ -312,7 +312,7 @@ Public Class FrmTdmToVoipProjectDetails
         WinController.TransferControl(ms)
         ' The switch type must be stored before ShowSingleRecordConversionPreview runs, because
         ' that method chooses the form from it.
-        m_ToSwitchType = DirectCast(ms.HashTable("SwitchType"), Switch.SwitchType)
+        m_ToSwitchType = DirectCast(ms.HashTable("SwitchType"), Unique.DTO.Table.Switch.SwitchType)
         Return CType(ms.HashTable("TdmToVoipData"), Dictionary(Of Guid, TdmToVoipBase))
     End Function
 

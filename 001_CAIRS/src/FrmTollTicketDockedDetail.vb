@@ -114,7 +114,7 @@ Public Class FrmTollTicketDockedDetail
     Private Sub m_treeConferenceAvailable_DoubleClickRow(ByVal sender As Object, ByVal e As CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.DoubleClickRowEventArgs) Handles m_treeConferenceAvailable.DoubleClickRow
         'Check that tree does not have any records that are missing required information.
 
-        If TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void Then
+        If TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void Then
             ' A voided ticket ignores double-clicks silently, without a message.
             Exit Sub
         End If
@@ -244,7 +244,7 @@ Public Class FrmTollTicketDockedDetail
     Private Sub MakeAppropriateAssignedParticipantFieldsReadOnly()
         Dim gridBand As UltraGridBand = grdAssignedParticipants.UltraGrid.Rows.Band
 
-        If TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void Then
+        If TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void Then
             ' When the toll ticket is voided, make the fields and delete button readonly.
             For Each currentColumn As UltraGridColumn In gridBand.Columns
                 currentColumn.CellActivation = Activation.Disabled
@@ -266,7 +266,7 @@ Public Class FrmTollTicketDockedDetail
     ''' A cell that already has a value is cleared, along with its UTC counterpart.
     ''' </summary>
     Private Sub m_uGridAssignedParticipant_ClickCellButton(sender As Object, e As CellEventArgs) Handles m_uGridAssignedParticipant.ClickCellButton
-        If TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void Then
+        If TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void Then
             Exit Sub
         End If
 
@@ -438,10 +438,10 @@ Public Class FrmTollTicketDockedDetail
             ' Answering No leaves those changes pending on the form.
             TollTicketMain.ClosingDateTime = Now
             TollTicketMain.ClosingOperatorNumber = Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.OperatorNumber
-            TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Complete
+            TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Complete
             amcTollTicketHeader.HasChanges = True
             ' The control number is marked Used and tied to this ticket's GUID.
-            ctlTTControlNumber.ChangeControlNumberStatus(TollTicketControlNumbers.Status.Used, TollTicketMain.GUID)
+            ctlTTControlNumber.ChangeControlNumberStatus(Unique.DTO.Table.TollTicketControlNumbers.Status.Used, TollTicketMain.GUID)
 
             'Ask user if they want to save and proceed with completing the record in the editor
             If DisplayMessage.Show("Would you like to save and close this ticket?", "Save and Close Ticket", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -472,7 +472,7 @@ Public Class FrmTollTicketDockedDetail
 
             'Stop processing if the ticket cannot be reopened because it is not either complete or void
             Select Case TollTicketMain.TicketStatus
-                Case Unique.CAIRS.Common.Schema.TollTicketMain.Status.Complete, Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void
+                Case Unique.DTO.Table.TollTicketMain.Status.Complete, Unique.DTO.Table.TollTicketMain.Status.Void
                     'Continue Processing
                 Case Else
                     DisplayMessage.Show("This ticket is not complete or void and cannot be reopened.", "Cannot reopen ticket", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -481,7 +481,7 @@ Public Class FrmTollTicketDockedDetail
 
             ' The control number goes back to Assigned before the ticket fields are reset. If this
             ' call throws, the ticket status is left unchanged.
-            ctlTTControlNumber.ReOpenTollTicket(TollTicketControlNumbers.Status.Assigned, TollTicketMain.GUID)
+            ctlTTControlNumber.ReOpenTollTicket(Unique.DTO.Table.TollTicketControlNumbers.Status.Assigned, TollTicketMain.GUID)
 
             'Legitimate to Reopen, therefore complete the steps
             'Set closing data
@@ -489,7 +489,7 @@ Public Class FrmTollTicketDockedDetail
             ' Closing date and operator are cleared so a reopened ticket carries no closing data
             ' until it is completed again.
             TollTicketMain.ClosingOperatorNumber = String.Empty
-            TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Open
+            TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Active
             amcTollTicketHeader.HasChanges = True
 
             ' The save keeps the form open, unlike complete and void, which ask to close.
@@ -546,8 +546,8 @@ Public Class FrmTollTicketDockedDetail
                 txtComments.Text = objDialogResponse.Note
             End Using
 
-            ctlTTControlNumber.ChangeControlNumberStatus(TollTicketControlNumbers.Status.Available, TollTicketMain.GUID)
-            TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void
+            ctlTTControlNumber.ChangeControlNumberStatus(Unique.DTO.Table.TollTicketControlNumbers.Status.Available, TollTicketMain.GUID)
+            TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void
             amcTollTicketHeader.HasChanges = True
             ' Blank required fields are filled with "VOID" so the required-field validation run on
             ' save does not block a voided ticket.
@@ -627,14 +627,14 @@ Public Class FrmTollTicketDockedDetail
     Private Sub LoadDetails_AfterLoad_SetTollTicketMainHelper()
         ' TollTicketMain reads through this helper, so the property is unusable until this runs.
         ' It is rebuilt after each save so it wraps the header's current DisplayData.
-        m_tollTicketMain = New Main(amcTollTicketHeader.DisplayData)
+        m_tollTicketMain = New TollTicket.Main(amcTollTicketHeader.DisplayData)
         m_tollTicketMain.SetCurrentRowToFirstRow(True)
     End Sub
 
     'Copies the comments of the header amc into the comments textbox on the docked area for ease of development. 
     Private Sub CopyHeaderCommentToTextBoxOnLoad()
         txtComments.Text = TollTicketMain.TollTicketComments
-        If TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void Then
+        If TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void Then
             ' When the toll ticket is voided, make the comment of the toll ticket read only.
             txtComments.ReadOnly = True
         End If
@@ -693,7 +693,7 @@ Public Class FrmTollTicketDockedDetail
             SingleDetail.TTMainGUID = TollTicketMain.GUID
         End If
         ' Once the table has been loaded into the amc, change ConnectionMadeTimeStamp, disconnectionMadeTimeStamp, and timestamps to be readonly entirely.
-        If TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void Then
+        If TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void Then
             ' When the toll ticket is voided, make all the single detail table read only.
             amcSingleDetail.MakeReadOnly(Activation.Disabled)
         Else
@@ -723,7 +723,7 @@ Public Class FrmTollTicketDockedDetail
 
         amcConferenceDetail.Initialize(ms, 0, Nothing)
         ' Once the table has been loaded into the amc, change ConferenceStartedTimeStamp, ConferenceEndedTimeStamp, and timestamps to be readonly entirely.
-        If TollTicketMain.TicketStatus = Unique.CAIRS.Common.Schema.TollTicketMain.Status.Void Then
+        If TollTicketMain.TicketStatus = Unique.DTO.Table.TollTicketMain.Status.Void Then
             ' When the toll ticket is voided, make all the conference detail table read only.
             amcConferenceDetail.MakeReadOnly(Activation.Disabled)
         Else
@@ -1085,11 +1085,11 @@ Public Class FrmTollTicketDockedDetail
     End Function
 
 
-    Private m_tollTicketMain As Main
+    Private m_tollTicketMain As TollTicket.Main
     ''' <summary>
     ''' Reading this before LoadDetails_AfterLoad throws, because m_tollTicketMain is still Nothing.
     ''' </summary>
-    Public ReadOnly Property TollTicketMain As Main.FieldValueClass
+    Public ReadOnly Property TollTicketMain As TollTicket.Main.FieldValueClass
         Get
             Return m_tollTicketMain.Values
         End Get

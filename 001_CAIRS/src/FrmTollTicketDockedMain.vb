@@ -159,7 +159,7 @@ Partial Public Class FrmTollTicketDockedMain
         m_frmTollTicketDetail.ReopenTicket()
         ' Status.Active is passed as given rather than read back from the ticket, so protection is
         ' lifted regardless of the status ReopenTicket leaves.
-        RemoveProtectionOnDetailForm(CairsTollTickets.Status.Active)
+        RemoveProtectionOnDetailForm(DTO.Table.TollTicketMain.Status.Active)
     End Sub
 
     Private Sub VoidTollTicket()
@@ -214,9 +214,9 @@ Partial Public Class FrmTollTicketDockedMain
         ' so gets the call action buttons.
         Dim isSingleTicket As Boolean = (m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.None)
 
-        Dim tcStatus As CairsTollTickets.Status = m_frmTollTicketDetail.TollTicketMain.TicketStatus
-        Dim isActiveTicket As Boolean = (tcStatus = CairsTollTickets.Status.Active)
-        Dim isVoidTicket As Boolean = (tcStatus = CairsTollTickets.Status.Void)
+        Dim tcStatus As DTO.Table.TollTicketMain.Status = m_frmTollTicketDetail.TollTicketMain.TicketStatus
+        Dim isActiveTicket As Boolean = (tcStatus = DTO.Table.TollTicketMain.Status.Active)
+        Dim isVoidTicket As Boolean = (tcStatus = DTO.Table.TollTicketMain.Status.Void)
 
         ' With no type set and an Active status, VIP and call actions follow this flag, Reopen is
         ' off and Void is off; a Void status turns off everything except a disabled Void.
@@ -255,8 +255,8 @@ Partial Public Class FrmTollTicketDockedMain
     ''' Does nothing for Active tickets. Single and Conference decide which panel is locked, and any
     ''' other type only makes the comments read-only.
     ''' </summary>
-    Private Sub SetProtectionOnDetailForm(ByVal ticketStatus As CairsTollTickets.Status)
-        If ticketStatus <> CairsTollTickets.Status.Active Then
+    Private Sub SetProtectionOnDetailForm(ByVal ticketStatus As DTO.Table.TollTicketMain.Status)
+        If ticketStatus <> DTO.Table.TollTicketMain.Status.Active Then
             m_frmTollTicketDetail.txtComments.ReadOnly = True
             If m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.Single Then
                 m_frmTollTicketDetail.amcSingleDetail.MakeReadOnly(Activation.ActivateOnly)
@@ -274,8 +274,8 @@ Partial Public Class FrmTollTicketDockedMain
     ''' This mirrors SetProtectionOnDetailForm and does nothing unless the status is Active. Panels
     ''' are set to AllowEdit through RemoveProtection.
     ''' </summary>
-    Private Sub RemoveProtectionOnDetailForm(ByVal ticketStatus As CairsTollTickets.Status)
-        If ticketStatus = CairsTollTickets.Status.Active Then
+    Private Sub RemoveProtectionOnDetailForm(ByVal ticketStatus As DTO.Table.TollTicketMain.Status)
+        If ticketStatus = DTO.Table.TollTicketMain.Status.Active Then
             m_frmTollTicketDetail.txtComments.ReadOnly = False
             If m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.Single Then
                 m_frmTollTicketDetail.amcSingleDetail.MakeReadOnly(RemoveProtection)

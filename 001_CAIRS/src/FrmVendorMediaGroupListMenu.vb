@@ -1,6 +1,7 @@
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Actions
+Imports VendorMediaImportProjectFile = Unique.CAIRS.Common.Schema.VendorMediaImportProjectFile
 
 ''' <summary>
 ''' List form for vendor media import projects. Delete is relabelled as rollback, and the "All File

@@ -127,7 +127,7 @@ Public Class FrmVendorMediaTemplateCreateDelimiterCustom
             Dim dr As DataRow
 
             ' Reuses the first row from the begin step. Otherwise a new row gets a fresh GUID.
-            If IsDataTableWithRows(dt) Then
+            If ADOMod.IsDataTableWithRows(dt) Then
                 dr = dt.Rows(0)
             Else
                 dr = dt.NewRow()

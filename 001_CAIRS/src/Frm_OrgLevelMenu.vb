@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 ''' <summary>
 ''' List of organization levels. After each load it records the highest level shown.
 ''' </summary>

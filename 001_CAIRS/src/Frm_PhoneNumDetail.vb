@@ -63,8 +63,8 @@ Public Class Frm_PhoneNumDetail
             myTable = myDataset.Tables(0)
 
             bldgComboEditor.DataSource = myTable
-            bldgComboEditor.ValueMember = myDir.Fn(Unique.CAIRS.Common.Schema.Building.Fields.b_GUID, False)
-            bldgComboEditor.DisplayMember = myDir.Fn(Unique.CAIRS.Common.Schema.Building.Fields.b_display_name, False)
+            bldgComboEditor.ValueMember = myDir.Fn(Unique.CAIRS.Common.Schema.Building.Fields.GUID, False)
+            bldgComboEditor.DisplayMember = myDir.Fn(Unique.CAIRS.Common.Schema.Building.Fields.Building_Name, False)
         End If
 
 

@@ -1,3 +1,4 @@
+Imports Unique.DTO.Table.SwitchSyncProject
 Imports System.IO
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
@@ -202,7 +203,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
 
 
     Private Sub filterDisplayByActionType(ByVal actionType As SwitchSyncAction)
-        If actionType = SwitchSyncAction.Scripts Then
+        If actionType = SwitchSyncAction.Run_Script_Only Then
             AMC.TheGrid.Rows(0).Cells(Fields.DataFilter.ToString()).Column.Hidden = True
             AMC.TheGrid.Rows(0).Cells(Fields.ScriptDisplayAdvancedOptions.ToString()).Column.Hidden = True
 
@@ -758,23 +759,23 @@ Partial Public Class Frm_SwitchSyncProjectMain
             Throw New InvalidOperationException("Unable to determine the action for this project")
         End If
         Select Case CType(AMC.TheGrid.Rows(0).Cells(Fields.Action.ToString()).Value, SwitchSyncAction)
-            Case Is = SwitchSyncAction.Ports
+            Case Is = SwitchSyncAction.Port
                 Return "PortDetail.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.NumberPlan
+            Case Is = SwitchSyncAction.Number_Plan
                 Return "NumberPlan.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.NumberPlanListing
+            Case Is = SwitchSyncAction.Number_Plan_Listing
                 Return "NumberPlanListing.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.TeamMembers
+            Case Is = SwitchSyncAction.Hunt_Group_Members
                 Return "HuntGroupMember.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.ConfiguredSetDetails
+            Case Is = SwitchSyncAction.Configured_Sets
                 Return "ConfiguredSetButtonDetails.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.FeatureKeyMapFeatureIndex
+            Case Is = SwitchSyncAction.Feature_Key_Maps
                 Return "FeatureKeyMapFeatureIndex.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.SpeedDialGroups
+            Case Is = SwitchSyncAction.Switch_Speed_Dial
                 Return "SwitchSpeedDialGroupView.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.TeamAssignments
+            Case Is = SwitchSyncAction.Switch_Hunt_Group_Members
                 Return "SwitchHuntGroupMember.INSERT.BEGIN"
-            Case Is = SwitchSyncAction.CallPickupGroup
+            Case Is = SwitchSyncAction.Call_Pick_Up
                 Return "CallPickUpGroupMember.INSERT.BEGIN"
             Case Else
                 Throw New InvalidOperationException("Unable to determine the action for this project")
@@ -787,23 +788,23 @@ Partial Public Class Frm_SwitchSyncProjectMain
             Throw New InvalidOperationException("Unable to determine the action for this project")
         End If
         Select Case Me.GetSyncAction()
-            Case Is = SwitchSyncAction.Ports
+            Case Is = SwitchSyncAction.Port
                 Return "PortDetail.UPDATE.PerformSync"
-            Case Is = SwitchSyncAction.NumberPlan
+            Case Is = SwitchSyncAction.Number_Plan
                 Return "NumberPlan.UPDATE.PerformSync"
-            Case Is = SwitchSyncAction.NumberPlanListing
+            Case Is = SwitchSyncAction.Number_Plan_Listing
                 Return "NumberPlanListing.UPDATE.PerformSync"
-            Case Is = SwitchSyncAction.TeamMembers
+            Case Is = SwitchSyncAction.Hunt_Group_Members
                 Return "HuntGroupMember.UPDATE.PerformSync"
-            Case Is = SwitchSyncAction.ConfiguredSetDetails
+            Case Is = SwitchSyncAction.Configured_Sets
                 Return "ConfiguredSetButtonDetails.UPDATE.PerformSync"
-            Case Is = SwitchSyncAction.FeatureKeyMapFeatureIndex
+            Case Is = SwitchSyncAction.Feature_Key_Maps
                 Return "FeatureKeyMapFeatureIndex.UPDATE.PERFORMSYNC"
-            Case Is = SwitchSyncAction.SpeedDialGroups
+            Case Is = SwitchSyncAction.Switch_Speed_Dial
                 Return "SwitchSpeedDialGroupView.UPDATE.PERFORMSYNC"
-            Case Is = SwitchSyncAction.TeamAssignments
+            Case Is = SwitchSyncAction.Switch_Hunt_Group_Members
                 Return "SwitchHuntGroupMember.UPDATE.PerformSync"
-            Case Is = SwitchSyncAction.CallPickupGroup
+            Case Is = SwitchSyncAction.Call_Pick_Up
                 Return "CallPickUpGroupMember.UPDATE.PERFORMSYNC"
             Case Else
                 Throw New InvalidOperationException("Unable to determine the action for this project")

@@ -1,3 +1,4 @@
+Imports Unique.DTO.Table.SwitchSyncProject
 Imports Unique.Utilities
 Imports Unique.CoreBase
 Imports System.ComponentModel
@@ -8,7 +9,6 @@ Imports Unique.Utilities.Search
 Imports Unique.Utilities.Generic
 Imports System.DBNull
 Imports System.InvalidOperationException
-Imports System.IDisposable
 Imports Unique.CAIRS.Common.Display
 Imports System.Text.RegularExpressions
 Imports CAIRS.ControlUtilities
@@ -384,23 +384,23 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Function GetPerformSyncAction() As String
         Select Case SyncAction
 
-            Case SwitchSyncAction.PortDetail
+            Case SwitchSyncAction.Port
                 Return "PortDetail.UPDATE.PerformSync"
-            Case SwitchSyncAction.NumberPlan
+            Case SwitchSyncAction.Number_Plan
                 Return "NumberPlan.UPDATE.PerformSync"
-            Case SwitchSyncAction.NumberPlanListing
+            Case SwitchSyncAction.Number_Plan_Listing
                 Return "NumberPlanListing.UPDATE.PerformSync"
-            Case SwitchSyncAction.HuntGroupMembersForHuntPilotDNSync
+            Case SwitchSyncAction.Hunt_Group_Members
                 Return "HuntGroupMember.UPDATE.PerformSync"
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 Return "ConfiguredSetButtonDetails.UPDATE.PerformSync"
-            Case SwitchSyncAction.FeatureKeyMap
+            Case SwitchSyncAction.Feature_Key_Maps
                 Return "FeatureKeyMapFeatureIndex.UPDATE.PERFORMSYNC"
-            Case SwitchSyncAction.SwitchSpeedDial_Group
+            Case SwitchSyncAction.Switch_Speed_Dial
                 Return "SwitchSpeedDialGroupView.UPDATE.PERFORMSYNC"
-            Case SwitchSyncAction.SwitchHuntGroupMembers_ForHG
+            Case SwitchSyncAction.Switch_Hunt_Group_Members
                 Return "SwitchHuntGroupMember.UPDATE.PerformSync"
-            Case SwitchSyncAction.CallPickUpGroupMembership
+            Case SwitchSyncAction.Call_Pick_Up
                 Return "CallPickUpGroupMember.UPDATE.PERFORMSYNC"
             Case Else
                 Throw New System.InvalidOperationException("Unable to determine the action for this project")
@@ -411,23 +411,23 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Function GetReportResultsAction() As String
         Select Case SyncAction
 
-            Case SwitchSyncAction.PortDetail
+            Case SwitchSyncAction.Port
                 Return "PortDetailDataSync.LIST"
-            Case SwitchSyncAction.NumberPlan
+            Case SwitchSyncAction.Number_Plan
                 Return "NumberPlanDataSync.LIST"
-            Case SwitchSyncAction.NumberPlanListing
+            Case SwitchSyncAction.Number_Plan_Listing
                 Return "NumberPlanListingDataSync.LIST"
-            Case SwitchSyncAction.HuntGroupMembersForHuntPilotDNSync
+            Case SwitchSyncAction.Hunt_Group_Members
                 Return "HuntGroupMemberDataSync.LIST"
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 Return "ConfiguredSetDataSync.LIST"
-            Case SwitchSyncAction.FeatureKeyMap
+            Case SwitchSyncAction.Feature_Key_Maps
                 Return "FeatureKeyMapDataSync.LIST"
-            Case SwitchSyncAction.SwitchSpeedDial_Group
+            Case SwitchSyncAction.Switch_Speed_Dial
                 Return "SwitchSpeedDialGroupDataSync.LIST"
-            Case SwitchSyncAction.SwitchHuntGroupMembers_ForHG
+            Case SwitchSyncAction.Switch_Hunt_Group_Members
                 Return "SwitchHuntGroupMemberDataSync.LIST"
-            Case SwitchSyncAction.CallPickUpGroupMembership
+            Case SwitchSyncAction.Call_Pick_Up
                 Return "CallPickUpGroupDataSync.LIST"
             Case Else
                 Throw New System.InvalidOperationException("Unable to determine the action for this project")
@@ -438,23 +438,23 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Function GetStatusCountsAction() As String
         Select Case SyncAction
 
-            Case SwitchSyncAction.PortDetail
+            Case SwitchSyncAction.Port
                 Return "PortDetailDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.NumberPlan
+            Case SwitchSyncAction.Number_Plan
                 Return "NumberPlanDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.NumberPlanListing
+            Case SwitchSyncAction.Number_Plan_Listing
                 Return "NumberPlanListingDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.HuntGroupMembersForHuntPilotDNSync
+            Case SwitchSyncAction.Hunt_Group_Members
                 Return "HuntGroupMemberDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 Return "ConfiguredSetDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.FeatureKeyMap
+            Case SwitchSyncAction.Feature_Key_Maps
                 Return "FeatureKeyMapDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.SwitchSpeedDial_Group
+            Case SwitchSyncAction.Switch_Speed_Dial
                 Return "SwitchSpeedDialGroupDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.SwitchHuntGroupMembers_ForHG
+            Case SwitchSyncAction.Switch_Hunt_Group_Members
                 Return "SwitchHuntGroupMemberDataSync.LIST.GetStatusCounts"
-            Case SwitchSyncAction.CallPickUpGroupMembership
+            Case SwitchSyncAction.Call_Pick_Up
                 Return "CallPickUpGroupDataSync.LIST.GetStatusCounts"
             Case Else
                 Throw New System.InvalidOperationException("Unable to determine the action for this project")
@@ -465,23 +465,23 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Function GetReportResultsUpdateAction() As String
         Select Case SyncAction
 
-            Case SwitchSyncAction.PortDetail
+            Case SwitchSyncAction.Port
                 Return "PortDetailDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.NumberPlan
+            Case SwitchSyncAction.Number_Plan
                 Return "NumberPlanDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.NumberPlanListing
+            Case SwitchSyncAction.Number_Plan_Listing
                 Return "NumberPlanListingDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.HuntGroupMembersForHuntPilotDNSync
+            Case SwitchSyncAction.Hunt_Group_Members
                 Return "HuntGroupMemberDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 Return "ConfiguredSetDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.FeatureKeyMap
+            Case SwitchSyncAction.Feature_Key_Maps
                 Return "FeatureKeyMapDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.SwitchSpeedDial_Group
+            Case SwitchSyncAction.Switch_Speed_Dial
                 Return "SwitchSpeedDialGroupDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.SwitchHuntGroupMembers_ForHG
+            Case SwitchSyncAction.Switch_Hunt_Group_Members
                 Return "SwitchHuntGroupMemberDataSync.UPDATE.SetGoodRecordsToInProcess"
-            Case SwitchSyncAction.CallPickUpGroupMembership
+            Case SwitchSyncAction.Call_Pick_Up
                 Return "CallPickUpGroupDataSync.UPDATE.SetGoodRecordsToInProcess"
             Case Else
                 Throw New System.InvalidOperationException("Unable to determine the action for this project")
@@ -492,31 +492,31 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Sub SetInputRecordText()
         Select Case SyncAction
 
-            Case SwitchSyncAction.PortDetail
+            Case SwitchSyncAction.Port
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Port"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Port"
-            Case SwitchSyncAction.NumberPlan
+            Case SwitchSyncAction.Number_Plan
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Plan"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Plan"
-            Case SwitchSyncAction.NumberPlanListing
+            Case SwitchSyncAction.Number_Plan_Listing
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Listing"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Listing"
-            Case SwitchSyncAction.HuntGroupMembersForHuntPilotDNSync
+            Case SwitchSyncAction.Hunt_Group_Members
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Group"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Group"
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Number Or Port"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Number Or Port"
-            Case SwitchSyncAction.FeatureKeyMap
+            Case SwitchSyncAction.Feature_Key_Maps
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Key Map"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Key Map"
-            Case SwitchSyncAction.SwitchSpeedDial_Group
+            Case SwitchSyncAction.Switch_Speed_Dial
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Group"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Group"
-            Case SwitchSyncAction.SwitchHuntGroupMembers_ForHG
+            Case SwitchSyncAction.Switch_Hunt_Group_Members
                 btnSyncOutOfSyncInputNew.Text = "Sync Single Group"
                 btnSyncNotInSwitchInputNew.Text = "Sync Single Group"
-            Case SwitchSyncAction.CallPickUpGroupMembership
+            Case SwitchSyncAction.Call_Pick_Up
                 btnSyncOutOfSyncInputNew.Text = "Sync Input Call Pick Up Group"
                 btnSyncNotInSwitchInputNew.Text = "Sync Input Call Pick Up Group"
 
@@ -577,9 +577,9 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Function GetSort() As String
 
         Select Case SyncAction
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 Return "Port_Name, Button_Type, Button_Number"
-            Case SwitchSyncAction.HuntGroupMembersForHuntPilotDNSync
+            Case SwitchSyncAction.Hunt_Group_Members
                 Return SwitchHuntGroupMember.Fields.Hunt_Pilot_GUID.ToString() _
                        & "," & SwitchHuntGroupMember.Fields.Device_Name_GUID.ToString()
 
@@ -591,7 +591,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
     Private Function GetSearchFieldAfterUpdate() As String
         Select Case SyncAction
 
-            Case SwitchSyncAction.ConfiguredSet
+            Case SwitchSyncAction.Configured_Sets
                 Return "SetButtonGUID"
         End Select
         Return "GUID"
@@ -975,7 +975,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
     ''' table's ValueKEY column, or for every key when there is no reference table. Each value must
     ''' be a Guid, because the CType fails on any other type.
     ''' </summary>
-    Private Shadows Sub BuildSearchGroup(ByVal colKey As String, ByVal ddTable As DataTable, ByVal searchGroup As Group, ByVal distinctTable As DataTable)
+    Private Shadows Sub BuildSearchGroup(ByVal colKey As String, ByVal ddTable As DataTable, ByVal searchGroup As Search.Group, ByVal distinctTable As DataTable)
 
         Dim i As Integer
         For i = 0 To distinctTable.Rows.Count - 1

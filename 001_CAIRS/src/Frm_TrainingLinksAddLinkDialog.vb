@@ -77,11 +77,11 @@ Public Class Frm_TrainingLinksAddLinkDialog
     Private Sub PopulateDefaultValues()
         With m_dt.Rows(0)
             .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.Help_Key)) = m_HelpKey
-            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.FormName)) = m_FormCaption
+            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.Note)) = m_FormCaption
             ' DateAdded records when the dialog loaded, not when it was saved.
-            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.DateAdded)) = Date.Now
-            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.CAIRSVersion)) = My.Application.Info.Version.ToString
-            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.ContentType)) = 0
+            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.Creation_Date)) = Date.Now
+            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.Version)) = My.Application.Info.Version.ToString
+            .Item(m_schTrainingLinks.Fn(TrainingLinks.Fields.Content_Type)) = 0
         End With
     End Sub
 
@@ -132,7 +132,7 @@ Public Class Frm_TrainingLinksAddLinkDialog
     Private Function AdditionalValidate() As Boolean
         Dim schTrainingLinks As New TrainingLinks
 
-        Return TrainingLinksUtility.IsValidURL(m_dt.Rows(0)(schTrainingLinks.Fn(TrainingLinks.Fields.LinkURL)).ToString, Me)
+        Return TrainingLinksUtility.IsValidURL(m_dt.Rows(0)(schTrainingLinks.Fn(TrainingLinks.Fields.URL)).ToString, Me)
     End Function
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

@@ -22,7 +22,7 @@ Public Class RecordOpenerClient
       searchResult.CategoryKey = recordOpenArgs.RecordType
       searchResult.GUID = recordOpenArgs.RecordGuid
 
-      GlobalSearch.GlobalSearchShared.SearchClientHelper.OpenRecord(searchResult)
+      Global.CAIRS.GlobalSearch.GlobalSearchShared.SearchClientHelper.OpenRecord(searchResult)
     End If
   End Sub
 End Class

@@ -41,7 +41,7 @@ Public Class ScriptParameters
     Private m_programmableChange As Boolean = False
 
     Public Sub AddScriptToCollection(ByVal tableName As String, ByVal rowState As SwitchScriptTableAssoc.DataRowState, ByVal switchGuid As Guid, _
-                                     ByVal setCategory As Integer, ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType, ByVal relatedTableName As String, _
+                                     ByVal setCategory As Integer, ByVal btnNumber As Integer, ByVal btnType As Unique.DTO.Table.SetTypeButton.ButtonType, ByVal relatedTableName As String, _
                                      ByVal relatedFieldName As String, ByVal loadKnown As Boolean, Optional ByVal searchItem As Item = Nothing, Optional ByVal selectedRowInx As Integer = 0)
 
         m_selectedRow = selectedRowInx
@@ -305,9 +305,9 @@ Public Class ScriptLoadedEventArgs
 
     Private m_requestId As Guid
     Private m_btnNumber As Integer
-    Private m_btnType As SetTypeButton.ButtonType
+    Private m_btnType As Unique.DTO.Table.SetTypeButton.ButtonType
 
-    Sub New(ByVal requestId As Guid, ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType)
+    Sub New(ByVal requestId As Guid, ByVal btnNumber As Integer, ByVal btnType As Unique.DTO.Table.SetTypeButton.ButtonType)
         m_requestId = requestId
         m_btnNumber = btnNumber
         m_btnType = btnType
@@ -319,7 +319,7 @@ Public Class ScriptLoadedEventArgs
         End Get
     End Property
 
-    Public ReadOnly Property ButtonType() As SetTypeButton.ButtonType
+    Public ReadOnly Property ButtonType() As Unique.DTO.Table.SetTypeButton.ButtonType
         Get
             Return Me.m_btnType
         End Get

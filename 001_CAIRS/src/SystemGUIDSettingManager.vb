@@ -23,7 +23,7 @@ Public Class SystemGUIDSettingManager
 
     Private Sub LoadDataAsync()
         Dim model As New Unique.Utilities.ModelState("DefaultAccount.SELECT")
-        model.HashTable(Unique.CAIRS.Common.Schema.SystemGUIDSetting.Fields.Key.ToString) = SettingKey
+        model.HashTable(Unique.CAIRS.Common.Schema.SystemGUIDSetting.Fields.SettingKey.ToString) = SettingKey
         FrmGas.ShowProgress("Loading Default Account Information")
         WinController.TransferControlAsync(model, AddressOf AfterLoad)
     End Sub
@@ -75,7 +75,7 @@ Public Class SystemGUIDSettingManager
         Dim model As New Unique.Utilities.ModelState("DefaultAccount.UPDATE")
         model.HashTable("ReturnValue") = e.Model.CurrentValue
         ' The same key used for loading selects which setting is updated.
-        model.HashTable(Unique.CAIRS.Common.Schema.SystemGUIDSetting.Fields.Key.ToString) = SettingKey
+        model.HashTable(Unique.CAIRS.Common.Schema.SystemGUIDSetting.Fields.SettingKey.ToString) = SettingKey
         ' Cancel reports a failed update back to the editor.
         e.Cancel = Not WinController.TransferControl(model)
     End Sub

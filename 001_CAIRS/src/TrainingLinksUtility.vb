@@ -38,7 +38,7 @@ Public Class TrainingLinksUtility
         'Issue 4401
         Dim dddt As New Common.Schema.InMemory.TrainingLinks.DropDownContentType
         ds.Tables.Add(dddt.CustomDropdown)
-        Common.Display.Properties.ColumnIsDropdown(ds.Tables(0).Columns(dummyInMemory.Fn(Common.Schema.InMemory.TrainingLinks.Fields.DropDowns, False))) = True
+        Common.Display.Properties.ColumnIsDropdown(ds.Tables(0).Columns(dummyInMemory.Fn(Common.Schema.InMemory.TrainingLinks.Fields.Content_Type, False))) = True
         Return ds
     End Function
 
@@ -87,7 +87,7 @@ Public Class TrainingLinksUtility
         Dim emptyDs As New TrainingLinks
         ' Single quotes are doubled so the RowFilter stays valid, e.g. Don't becomes 'Don''t'.
         ' Rows are sorted by DisplayOrder.
-        Dim dv As New DataView(GetDataTableFromXML, emptyDs.Fn(TrainingLinks.Fields.HelpKey, False) & "='" & Replace(p_HelpKey, "'", "''") & "'", emptyDs.Fn(TrainingLinks.Fields.DisplayOrder, False), DataViewRowState.CurrentRows)
+        Dim dv As New DataView(GetDataTableFromXML, emptyDs.Fn(TrainingLinks.Fields.Help_Key, False) & "='" & Replace(p_HelpKey, "'", "''") & "'", emptyDs.Fn(TrainingLinks.Fields.DisplayOrder, False), DataViewRowState.CurrentRows)
         Return dv
     End Function
 

@@ -355,7 +355,7 @@ Public Class clsWorkOrder
     ''' The logged status is read from the dataset at call time, so calling this before or after
     ''' a status change decides which status is recorded.
     ''' </summary>
-    Public Sub LogWorkOrderActivity(ByVal msg As String, Optional ByVal srcCode As Common.Schema.WorkOrderActivity.LogSource = Common.Schema.WorkOrderActivity.LogSource.Admin)
+    Public Sub LogWorkOrderActivity(ByVal msg As String, Optional ByVal srcCode As Unique.DTO.Table.WorkOrderActivity.LogSource = Unique.DTO.Table.WorkOrderActivity.LogSource.Admin)
         Dim lgr As clsWorkOrderActivityLogger
         lgr = New clsWorkOrderActivityLogger(m_WorkOrderGUID)
         lgr.SourceCode = srcCode
@@ -883,7 +883,7 @@ Public Class clsWorkOrder
     ''' the returned model carries an exception.
     ''' </summary>
     Public Sub CloseWorkOrder(woGUID As Guid, woStatus As WorkOrderMain.CurrentStatus)
-        LogWorkOrderActivity("Work Order Complete.", WorkOrderActivity.LogSource.CloseWorkOrder)
+        LogWorkOrderActivity("Work Order Complete.", Unique.DTO.Table.WorkOrderActivity.LogSource.CloseWorkOrder)
         Dim wov As New View.WorkOrderStatic
         Dim cs As WorkOrderMain.CurrentStatus = woStatus
         Dim workOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)

@@ -7,7 +7,7 @@ Imports TCF.Users
 ''' Writes one WorkOrderActivity row per call, tagged with the work order and source code held here.
 ''' </summary>
 Public Class clsWorkOrderActivityLogger
-    Private m_SrcCode As WorkOrderActivity.LogSource
+    Private m_SrcCode As Unique.DTO.Table.WorkOrderActivity.LogSource
     Private m_WorkOrderGUID As Guid
 
 
@@ -18,16 +18,16 @@ Public Class clsWorkOrderActivityLogger
         m_WorkOrderGUID = woGUID
     End Sub
 
-    Public Sub New(ByVal woGUID As Guid, ByVal SrcCode As WorkOrderActivity.LogSource)
+    Public Sub New(ByVal woGUID As Guid, ByVal SrcCode As Unique.DTO.Table.WorkOrderActivity.LogSource)
         m_WorkOrderGUID = woGUID
         m_SrcCode = SrcCode
     End Sub
 
-    Public Property SourceCode() As WorkOrderActivity.LogSource
+    Public Property SourceCode() As Unique.DTO.Table.WorkOrderActivity.LogSource
         Get
             Return m_SrcCode
         End Get
-        Set(ByVal value As WorkOrderActivity.LogSource)
+        Set(ByVal value As Unique.DTO.Table.WorkOrderActivity.LogSource)
             m_SrcCode = value
         End Set
     End Property

@@ -100,12 +100,12 @@ Public Class ctlTollTicketControlNumber
     ulblTCOGroupName.Text = "TCO Group: " & TCOGroupName
   End Sub
 
-  Friend Sub ChangeControlNumberStatus(ByVal ControlNumberStatus As Unique.CAIRS.Common.Schema.TollTicketControlNumbers.Status, ByVal TTMainGUID As System.Guid)
+  Friend Sub ChangeControlNumberStatus(ByVal ControlNumberStatus As Unique.DTO.Table.TollTicketControlNumbers.Status, ByVal TTMainGUID As System.Guid)
     'set the control number's status to the passed in value
     mControlNumber.ChangeControlNumber(txtControlNumber.Text, ControlNumberStatus, TTMainGUID)
 	End Sub
 
-	Friend Sub ReOpenTollTicket(ByVal ControlNumberStatus As Unique.CAIRS.Common.Schema.TollTicketControlNumbers.Status, ByVal TTMainGuid As Guid)
+	Friend Sub ReOpenTollTicket(ByVal ControlNumberStatus As Unique.DTO.Table.TollTicketControlNumbers.Status, ByVal TTMainGuid As Guid)
 		mControlNumber.ReopenTollTicket(txtControlNumber.Text, ControlNumberStatus, TTMainGuid)
 	End Sub
 

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Public Class FrmCustomerCodeEnhancedAccountAssoc
+Partial Public Class FrmCustomerCodeEnhancedAccountAssoc
     Inherits CAIRS.FrmGenericListDetails
 
     'Form overrides dispose to clean up the component list.

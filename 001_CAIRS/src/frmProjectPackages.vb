@@ -721,7 +721,7 @@ Public Class FrmProjectPackages
         ' Requires the header to be loaded, because row 0 of its display table is read.
         Return New Common.WorkOrderInfo(Me.amcDetails.DisplayTable.Rows(0), True)
     End Function
-    Private Sub LogWorkOrderActivity(ByVal orderGUID As Guid, ByVal msg As String, ByVal srcCode As Common.Schema.WorkOrderActivity.LogSource)
+    Private Sub LogWorkOrderActivity(ByVal orderGUID As Guid, ByVal msg As String, ByVal srcCode As Unique.DTO.Table.WorkOrderActivity.LogSource)
         Dim activityLogger As New clsWorkOrderActivityLogger(orderGUID)
         activityLogger.SourceCode = srcCode
         activityLogger.LogMessage(msg, GetWorkOrderStatus(orderGUID), Nothing)

@@ -26,7 +26,7 @@ Public Class frmWorkCenterMenu
     ''' Work center actions are grouped with profile actions, which appear under the "Profile
     ''' Associations" label.
     ''' </summary>
-    Public Overloads Shared Function RelatedActions() As IActionSecurityGroup
+    Public Overloads Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Dim sg As New ActionSecurityGroup(New Actions.WorkCenter)
         sg.AddActionClass(New Actions.Profiles(), "Profile Associations")
         Return sg

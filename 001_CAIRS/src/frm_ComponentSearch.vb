@@ -867,7 +867,7 @@ Public Class frm_ComponentSearch
 
         ' The switch type column is read as a Byte and widened to the enum, so it must hold a
         ' value inside the enum's byte range.
-        Dim setSwitchType As Switch.SwitchType = CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.SwitchTYpe.ToString), Byte)
+        Dim setSwitchType As Unique.DTO.Table.Switch.SwitchType = CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.SwitchTYpe.ToString), Byte)
 
         Dim switchGUID As Guid
         ' A set with no switch is passed to the set form as Guid.Empty instead of failing on the
@@ -1014,7 +1014,7 @@ Public Class frm_ComponentSearch
         ' delete went through.
         Return Me.WinController.TransferControl(m, Me, True)
     End Function
-    Private Overloads Function GetSwitchType(ByVal switchGuid As Guid) As Switch.SwitchType
+    Private Overloads Function GetSwitchType(ByVal switchGuid As Guid) As Unique.DTO.Table.Switch.SwitchType
         Dim m As New ModelState("Switch.LIST.GetMySwitchType")
         m.HashTable.Add("GUID", switchGuid)
         Me.WinController.TransferControl(m)

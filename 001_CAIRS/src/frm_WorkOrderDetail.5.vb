@@ -489,7 +489,7 @@ Partial Public Class frm_WorkOrderDetail
                 End If
 
                 'refresh form
-                m_WorkOrder.LogWorkOrderActivity("Work Center Removed: " & p_WorkCenterObj.Name, Common.Schema.WorkOrderActivity.LogSource.Portal)
+                m_WorkOrder.LogWorkOrderActivity("Work Center Removed: " & p_WorkCenterObj.Name, DTO.Table.WorkOrderActivity.LogSource.Portal)
                 ' SetUpForm runs first, then InitForm rebuilds header, access and work-center
                 ' layout from the changed list.
                 SetUpForm()

@@ -360,7 +360,7 @@ Partial Public Class frm_WorkOrderDetail
                     ' The status is changed before the activity is logged, and both happen before
                     ' the save below.
                     m_WorkOrder.SetWorkOrderStatus(Lguid, WorkOrderMain.CurrentStatus.OnHold)
-                    m_WorkOrder.LogWorkOrderActivity(" Workorder put on Hold. " & vbCrLf & getReasonForm.InputText, WorkOrderActivity.LogSource.System)
+                    m_WorkOrder.LogWorkOrderActivity(" Workorder put on Hold. " & vbCrLf & getReasonForm.InputText, DTO.Table.WorkOrderActivity.LogSource.System)
                     PutOnHoldSuccess = True
                     ' Only putting an order on hold passes an action key; a release saves with an
                     ' empty key.
@@ -387,7 +387,7 @@ Partial Public Class frm_WorkOrderDetail
                 If retCode = Windows.Forms.DialogResult.OK Then
                     Dim Lguid As Guid = m_WorkOrder.WorkOrderGUID
                     m_WorkOrder.SetWorkOrderStatus(Lguid, WorkOrderMain.CurrentStatus.Started)
-                    m_WorkOrder.LogWorkOrderActivity(" Workorder removed from Hold. " & vbCrLf & frpOptionalMsg.InputText, WorkOrderActivity.LogSource.System)
+                    m_WorkOrder.LogWorkOrderActivity(" Workorder removed from Hold. " & vbCrLf & frpOptionalMsg.InputText, DTO.Table.WorkOrderActivity.LogSource.System)
                     PutOnHoldSuccess = True
                 ElseIf retCode = Windows.Forms.DialogResult.Cancel Then
                     Return PutOnHoldSuccess
@@ -443,7 +443,7 @@ Partial Public Class frm_WorkOrderDetail
 
                 actionKey = "WorkOrderCancel.UPDATE"
                 Dim CancelActivity As String = "Order Cancelled " & vbCrLf & form.InputText 'new line causes form fields to detach
-                m_WorkOrder.LogWorkOrderActivity(CancelActivity, WorkOrderActivity.LogSource.Troubleshooting)
+                m_WorkOrder.LogWorkOrderActivity(CancelActivity, DTO.Table.WorkOrderActivity.LogSource.Troubleshooting)
                 SaveWorkOrder(actionKey)
                 ' The parent closes whether or not the save succeeded.
                 m_parentForm.CloseParent()
@@ -471,7 +471,7 @@ Partial Public Class frm_WorkOrderDetail
 
                     'log the close of work center
                     Dim logActivity As String = "Work center: " & m_WorkOrder.ActiveWorkCenter.Name.ToString & " closed by " & Privileges.UserName
-                    m_WorkOrder.LogWorkOrderActivity(logActivity, WorkOrderActivity.LogSource.App)
+                    m_WorkOrder.LogWorkOrderActivity(logActivity, DTO.Table.WorkOrderActivity.LogSource.App)
 
                     ' When other updates remain, the form stays open for optional work centers to
                     ' be chosen. Otherwise the order is saved and the parent closed.
@@ -524,7 +524,7 @@ Partial Public Class frm_WorkOrderDetail
             Throw New Exception("Can't send work order back, call support")
         End If
 
-        m_WorkOrder.LogWorkOrderActivity("Order sent back to " & WorkCenterName, WorkOrderActivity.LogSource.User)
+        m_WorkOrder.LogWorkOrderActivity("Order sent back to " & WorkCenterName, DTO.Table.WorkOrderActivity.LogSource.User)
 
         'save header and current work center info
         SaveWorkOrder()
@@ -559,7 +559,7 @@ Partial Public Class frm_WorkOrderDetail
             m_WorkOrder.ActiveWorkCenter = workCenterObj
         End If
 
-        m_WorkOrder.LogWorkOrderActivity("Optional Work Center Activated: " & wcName, WorkOrderActivity.LogSource.User)
+        m_WorkOrder.LogWorkOrderActivity("Optional Work Center Activated: " & wcName, DTO.Table.WorkOrderActivity.LogSource.User)
 
     End Sub
 

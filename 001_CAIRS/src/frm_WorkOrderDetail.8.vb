@@ -8,7 +8,6 @@ Imports Unique.CAIRS.WPF
 Imports Unique.CAIRS.WPF.eForms
 Imports Unique.CAIRS.WPF.eForms.CustomControl
 Imports Unique.CAIRS.Core.Business
-Imports Unique.Cairs
 Imports System.Windows
 Imports Unique.CAIRS.ClientFacade
 

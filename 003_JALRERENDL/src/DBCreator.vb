@@ -95,7 +95,7 @@ Public Class DBCreator
 
             Dim v As New CAIRSDBDefaults(DBConnection.EnumDBType.SQLServer, m_DBConStr)
             Try
-                result &= v.UpdateVersionTableAndConvertData(RunBeforeOption.[Before], m_CmdLineManager.ProductList)
+                result &= v.UpdateVersionTableAndConvertData(RunBeforeOption.BeforeDiscrepancyChanges, m_CmdLineManager.ProductList)
             Catch ex As Exception
                 result &= vbCrLf & "** FAILED TO CONVERT DATA AND UPDATE THE VERSION NUMBER **" & vbCrLf & vbCrLf & ex.ToString
             End Try
@@ -219,7 +219,7 @@ Public Class DBCreator
 
             Try
 
-                result &= v3.UpdateVersionTableAndConvertData(RunBeforeOption.After, m_CmdLineManager.ProductList)
+                result &= v3.UpdateVersionTableAndConvertData(RunBeforeOption.AfterTableAndViewCreation, m_CmdLineManager.ProductList)
 
             Catch ex As Exception
                 result &= vbCrLf & "** FAILED TO CONVERT DATA AND UPDATE THE VERSION NUMBER **" & vbCrLf & vbCrLf & ex.ToString
@@ -354,6 +354,7 @@ Public Class DBCreator
 
 #Region "Create New Database Dataset"
     Private Sub CreateDatabase_AddSchemaToNewDataset(DsNew As DataSet)
+        TableCreationManagement.CreateAllCAIRSTablesInDataset(DsNew, m_CmdLineManager.BetaSchemaList, m_CmdLineManager.ProductList)
     End Sub
 #End Region
 

@@ -73,4 +73,12 @@ Public Class UniqueModelStateItem
     ''' </summary>
     Public Property IncludeIfValueIsNothing As Boolean
 
+    ''' <summary>
+    ''' Whether the item goes into a model: a fixed value that is Nothing only when
+    ''' IncludeIfValueIsNothing is set.
+    ''' </summary>
+    Public Function ShouldIncludeItem() As Boolean
+        Return ValueInModelState IsNot Nothing OrElse IncludeIfValueIsNothing
+    End Function
+
 End Class

@@ -833,7 +833,7 @@ Public Class ADOMod
     Public Shared Function SQLInnerJoin(
             ByVal firstTable As String, ByVal firstField As String,
             ByVal secondTable As String, ByVal secondField As String,
-            Optional ByVal includeFirstTable As Boolean = True,
+            Optional ByVal includeFirstTable As Boolean = False,
             Optional ByVal secondTableNewName As String = Nothing,
             Optional ByVal useNoLock As Boolean = False) As String
 
@@ -844,7 +844,7 @@ Public Class ADOMod
     Public Shared Function SQLLeftOuterJoin(
             ByVal firstTable As String, ByVal firstField As String,
             ByVal secondTable As String, ByVal secondField As String,
-            Optional ByVal includeFirstTable As Boolean = True,
+            Optional ByVal includeFirstTable As Boolean = False,
             Optional ByVal secondTableNewName As String = Nothing) As String
 
         Return SQLJoin(firstTable, firstField, secondTable, secondField,
@@ -854,7 +854,7 @@ Public Class ADOMod
     Public Shared Function SQLRightOuterJoin(
             ByVal firstTable As String, ByVal firstField As String,
             ByVal secondTable As String, ByVal secondField As String,
-            Optional ByVal includeFirstTable As Boolean = True,
+            Optional ByVal includeFirstTable As Boolean = False,
             Optional ByVal secondTableNewName As String = Nothing) As String
 
         Return SQLJoin(firstTable, firstField, secondTable, secondField,
@@ -864,7 +864,7 @@ Public Class ADOMod
     Public Shared Function SQLFullOuterJoin(
             ByVal firstTable As String, ByVal firstField As String,
             ByVal secondTable As String, ByVal secondField As String,
-            Optional ByVal includeFirstTable As Boolean = True,
+            Optional ByVal includeFirstTable As Boolean = False,
             Optional ByVal secondTableNewName As String = Nothing) As String
 
         Return SQLJoin(firstTable, firstField, secondTable, secondField,

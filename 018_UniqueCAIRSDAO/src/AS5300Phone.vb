@@ -35,7 +35,7 @@ Public Class AS5300Phone
         ReturnObject.SourceSchema = New Schema.AS5300Phone
         ReturnObject.Displays.InsertUpdate = "AS5300Phone.InsertUpdate"
         ReturnObject.Displays.ListClass = New Display.Keys.AS5300Phone.DisplayList
-        ReturnObject.AssignmentGUIDFieldName = Schema.Assignment.Fields.As5300PhoneGuid.ToString
+        ReturnObject.AssignmentGUIDFieldName = Schema.Assignment.Fields.AS5300SetGUID.ToString
         ReturnObject.SelectForOrderActionKey = "AS5300Phone.LIST.SelectForWorkOrder"
         ReturnObject.ComponentName = Schema.AS5300Phone.Fields.GUID.ToString
         Return ReturnObject
@@ -94,7 +94,7 @@ Public Class AS5300Phone
     ''' <remarks></remarks>
     Private Sub DoGetConnectivityBySetGUID(p_modelState As ModelState)
         ' Matches connectivity rows through the assignment's As5300PhoneGuid field.
-        Connectivity.GetConnectivityByRecordInModel(p_modelState, m_UserPrivs, Unique.CAIRS.Common.Schema.Assignment.Fields.As5300PhoneGuid)
+        Connectivity.GetConnectivityByRecordInModel(p_modelState, m_UserPrivs, Unique.CAIRS.Common.Schema.Assignment.Fields.AS5300SetGUID)
     End Sub
 
     ''' <summary>
@@ -169,7 +169,7 @@ Public Class AS5300Phone
             Dim assignmentGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("AssignmentGUID"))
             ' The new assignment is pointed at this set before it is handed, with the old
             ' assignment GUID, to DoAssignmentSwapAndDelete.
-            Dim assignment As Assignment = CairsSqlServerDB.Record(Of Assignment).FirstOrDefault(String.Format("WHERE {0} = @0", "GUID"), assignmentGuid)
+            Dim assignment As Schema.Assignment = CairsSqlServerDB.Record(Of Assignment).FirstOrDefault(String.Format("WHERE {0} = @0", "GUID"), assignmentGuid)
             assignment.AS5300SetGUID = dtoDetail.GUID
             BuildActions.DoAssignmentSwapAndDelete(assignment, oldAssignmentGuid)
         End If
@@ -321,7 +321,7 @@ Public Class AS5300Phone
                       fs.As5300Phone.TableName,
                       fs.Assignment.TableName,
                       fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.UniqueId, True),
-                      fs.Assignment.Fn(Schema.Assignment.Fields.As5300PhoneGuid, True),
+                      fs.Assignment.Fn(Schema.Assignment.Fields.AS5300SetGUID, True),
                       fs.CrossConnect.TableName,
                       fs.Assignment.Fn(Schema.Assignment.Fields.GUID, True),
                       fs.CrossConnect.Fn(Schema.CrossConnect.Fields.AssignmentGuid, True),

@@ -268,10 +268,10 @@ End Class
 
 Class SyncProjectSearchGroups
     Private m_projectGuid As Guid
-    Private m_processingState As Schema.SwitchSyncProject.SyncRecordProcessingState
+    Private m_processingState As DTO.Table.SwitchSyncProject.SyncRecordProcessingState
     Private m_notInSwitchRecords As Boolean
 
-    Public Sub New(projectGuid As Guid, processingState As Schema.SwitchSyncProject.SyncRecordProcessingState,
+    Public Sub New(projectGuid As Guid, processingState As DTO.Table.SwitchSyncProject.SyncRecordProcessingState,
                    notInSwitchRecords As Boolean)
         m_projectGuid = projectGuid
         m_processingState = processingState
@@ -287,11 +287,11 @@ Class SyncProjectSearchGroups
         Else
 
             Select Case m_processingState
-                Case Schema.SwitchSyncProject.SyncRecordProcessingState.Complete
+                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete
                     searchGroup = GetInSyncRecordsGroup()
-                Case Schema.SwitchSyncProject.SyncRecordProcessingState.Ready
+                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Ready
                     searchGroup = GetOutOfSyncRecordsGroup()
-                Case Schema.SwitchSyncProject.SyncRecordProcessingState.Exception_UnknownResultFromGetDeviceData
+                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Exception_UnknownResultFromGetDeviceData
                     searchGroup = GetUnableToSyncRecordsGroup()
                 Case Else
                     'If you get to here, you're in trouble. If modifying search with new target state
@@ -315,12 +315,12 @@ Class SyncProjectSearchGroups
         Dim searchGrp As Group = GetBaseGroup()
 
         searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
-                                           Schema.SwitchSyncProject.SyncRecordProcessingState.Complete, DbType.Int32))
+                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete, DbType.Int32))
         searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
-                                           Schema.SwitchSyncProject.SyncRecordProcessingState.Exception_UnknownResultFromGetDeviceData, DbType.Int32))
+                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Exception_UnknownResultFromGetDeviceData, DbType.Int32))
         searchGrp.AddItemToSearch(
             New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "<>",
-                     Schema.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
+                     DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
 
         Dim rowExceptionGrp As New Group(SearchOperator.[OR])
 
@@ -338,12 +338,12 @@ Class SyncProjectSearchGroups
         Dim searchGrp As Group = GetBaseGroup()
 
         searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
-                                           Schema.SwitchSyncProject.SyncRecordProcessingState.Complete, DbType.Int32))
+                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete, DbType.Int32))
         searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
-                                           Schema.SwitchSyncProject.SyncRecordProcessingState.Ready, DbType.Int32))
+                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Ready, DbType.Int32))
         searchGrp.AddItemToSearch(
             New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "<>",
-                     Schema.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
+                     DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
 
         searchGrp.AddItemToSearch(
             New Item(Schema.SwitchSyncCommonFields.SyncRowException.ToString(), " LIKE ", "%EXCEPTION%", DbType.String))
@@ -355,7 +355,7 @@ Class SyncProjectSearchGroups
         Dim searchGrp As Group = GetBaseGroup()
         searchGrp.AddItemToSearch(
             New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "=",
-                     Schema.SwitchSyncProject.SwitchSyncRecordState.NotInSwitch, DbType.Int32))
+                     DTO.Table.SwitchSyncProject.SwitchSyncRecordState.NotInSwitch, DbType.Int32))
 
         Return searchGrp
     End Function

@@ -15,7 +15,7 @@ Public Class AccountStatusConfiguration
 
 	Private Shared Function Settings() As DAOBaseHelper
 		Dim rVal As New DAOBaseHelper(New Common.Actions.AccountStatusConfiguration, "Account Status Change Configuration")
-		rVal.PrimarySortField = Common.Schema.AccountStatusConfiguration.Fields.Name.ToString
+		rVal.PrimarySortField = Common.Schema.AccountStatusConfiguration.Fields.Account_Status.ToString
 		rVal.SourceSchema = New Common.Schema.AccountStatusConfiguration()
 		rVal.Displays.InsertUpdate = GetType(AccountStatusConfiguration).Name & ".List"
 		rVal.Displays.List = GetType(AccountStatusConfiguration).Name & ".List"
@@ -43,11 +43,11 @@ Public Class AccountLatePaymentHistory
 		Dim table As New Common.Schema.View.AccountLatePaymentHistory
 		' Newest actions first. The CreatedDate column is qualified through the view, so the
 		' sort names the view's column.
-		rVal.PrimarySortField = table.Fn(Common.Schema.LatePaymentActionHistory.Fields.CreatedDate) & " DESC"
+		rVal.PrimarySortField = table.Fn(Common.Schema.LatePaymentActionHistory.Fields.Action_Date) & " DESC"
 		rVal.SourceSchema = table
 		' Parent filtering uses the history table's ParentGUID, qualified through the view in
 		' the same way.
-		rVal.ParentGuidFieldName = table.Fn(Common.Schema.LatePaymentActionHistory.Fields.ParentGUID)
+		rVal.ParentGuidFieldName = table.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID)
 		rVal.Displays.InsertUpdate = GetType(AccountLatePaymentHistory).Name & ".InsertUpdate"
 		rVal.Displays.List = GetType(AccountLatePaymentHistory).Name & ".List"
 

@@ -298,7 +298,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
     ''' </summary>
     Private Function GetLastAccountBillDate(ByVal thisAccountGuid As Guid) As Date?
         Dim schema As New Common.Schema.BilledHistory
-        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.BilledHistory.Fields.billing_account_guid), , thisAccountGuid)
+        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID), , thisAccountGuid)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem, , "ORDER BY " & schema.Fn(Common.Schema.BilledHistory.Fields.bill_cycle_end) & " DESC", 1)
         If dt.Rows.Count > 0 Then
             Return CDate(dt.Rows(0).Item(schema.Fn(Common.Schema.BilledHistory.Fields.bill_cycle_end)))
@@ -328,12 +328,12 @@ Public Class AccountStatusManagement : Inherits DAOBase
 
         Dim subscriberInfo = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.SubscriberMain.DTOBasic).Single(subscriberId)
 
-        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.site_guid), subscriberInfo.SiteGUID)
-        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.subscriber_guid), subscriberInfo.GUID)
-        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.organization_guid), subscriberInfo.OrganizationGUID)
-        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.account_guid), acctGuid)
+        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.SiteGUID), subscriberInfo.SiteGUID)
+        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberGUID), subscriberInfo.GUID)
+        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.OrganizationGUID), subscriberInfo.OrganizationGUID)
+        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.AccountGUID), acctGuid)
         UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.description), configDTO.WorkOrderDescription)
-        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.workflow_guid), configDTO.WorkFlowGUID)
+        UpdateAccountStatus__GenerateWorkOrder_AddModelItem(modelOrder, woSchema.Fn(Common.Schema.WorkOrderMain.Fields.WorkFlowGUID), configDTO.WorkFlowGUID)
 
         Dim dao As New WorkOrderMain()
         dao.CreateWorkOrderFromModel(modelOrder, m_UserPrivs, woSchema)

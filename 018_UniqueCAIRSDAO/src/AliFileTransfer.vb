@@ -29,8 +29,8 @@ Public Class AliFileTransfer
       If Not ds Is Nothing AndAlso ds.Tables.Count > 0 Then
         ' Only the first table is formatted, and the column is looked up by the DateTimePattern1
         ' field name, so that display must return this column.
-        Dim dc As DataColumn = ds.Tables(0).Columns(Common.Schema.AliFileTransfer.Fields.DateTimePattern1.ToString)
-        Common.Display.Properties.ColumnDataFormat(dc) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateCybeliaFormatPattern1
+        Dim dc As DataColumn = ds.Tables(0).Columns(Common.Schema.AliFileTransfer.Fields.Last_Push_Date_Time.ToString)
+        Common.Display.Properties.ColumnDataFormat(dc) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateOnly
       End If
     End If
   End Sub
@@ -44,8 +44,8 @@ Public Class AliFileTransfer
           If Not ds Is Nothing AndAlso ds.Tables.Count > 0 Then
             ' The log list formats the log schema's LastModifiedDate column, not the settings
             ' column formatted in DoSelect.
-            Dim dc As DataColumn = ds.Tables(0).Columns(Common.Schema.AliFileTransferLog.Fields.LastModifiedDate.ToString)
-            Common.Display.Properties.ColumnDataFormat(dc) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateCybeliaFormatPattern1
+            Dim dc As DataColumn = ds.Tables(0).Columns(Common.Schema.AliFileTransferLog.Fields.Date_Time.ToString)
+            Common.Display.Properties.ColumnDataFormat(dc) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateOnly
           End If
         End If
       Case Else

@@ -90,7 +90,7 @@ Public Class ArchiveHistory
         cmdBldr.AddRawSQLText("DELETE FROM " & schema.TableName)
         ' The delete matches the table's GUID column against the quoted GUID text, so at most
         ' the rows with that GUID are removed.
-        cmdBldr.AddRawSQLText(" WHERE " & schema.TableName & "." & schema.Fn(Schema.ArchiveHistory.Fields.GUID))
+        cmdBldr.AddRawSQLText(" WHERE " & schema.TableName & "." & schema.Fn(Common.Schema.ArchiveHistory.Fields.GUID))
         cmdBldr.AddRawSQLText(" = '" & gdArchiveHistoryGUID.ToString() & "'")
         Dim Cmd = cmdBldr.BuildDbCommand()
         Try

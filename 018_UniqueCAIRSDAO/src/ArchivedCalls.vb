@@ -19,7 +19,7 @@ Public Class ArchivedCalls
 
   Private Shared Function Settings() As DAOBaseHelper
     Dim helper As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.ArchivedCalls, "Archived Calls")
-    helper.PrimarySortField = view.CallRecordArchiveList.Fields.CallDateTimeStart.ToString & " DESC"
+    helper.PrimarySortField = view.CallRecordArchiveList.Fields.Call_Date.ToString & " DESC"
     helper.SecondarySortField = view.CallRecordArchiveList.Fields.CallSeq.ToString()
     helper.SourceSchema = New view.CallRecordArchiveList()
     helper.Displays.List = "ArchivedCalls.List"

@@ -99,7 +99,7 @@ Public Class Assignment
 		Dim builder = New DAOHelper.DAOCommandBuilder(daoHelper)
 		builder.AddRawSQLText("SELECT " & setMainSchema.Fn(setMainSchema.Fields.GUID, True) & ", " & assignmentSchema.Fn(assignmentSchema.Fields.GUID, True) & " AS AssignmentGUID ")
 		builder.AddRawSQLText(" FROM " & setMainSchema.TableName & " LEFT OUTER JOIN " & assignmentSchema.TableName & " ON " & setMainSchema.Fn(setMainSchema.Fields.GUID, True) & "=")
-		builder.AddRawSQLText(assignmentSchema.Fn(assignmentSchema.Fields.SetMainGUID, True) & " WHERE " & assignmentSchema.Fn(assignmentSchema.Fields.SetMainGUID, True) & " IS NULL")
+		builder.AddRawSQLText(assignmentSchema.Fn(assignmentSchema.Fields.SetGUID, True) & " WHERE " & assignmentSchema.Fn(assignmentSchema.Fields.SetGUID, True) & " IS NULL")
 
 		Dim dbCommand = builder.BuildDbCommand
 		Dim reader = daoHelper.DB.ExecuteReader(dbCommand)
@@ -111,11 +111,11 @@ Public Class Assignment
 			setMainGUID = reader.GetGuid(0)
 
 			builder = New DAOHelper.DAOCommandBuilder(daoHelper)
-			builder.AddRawSQLText("INSERT INTO " & assignmentSchema.TableName & "(" & assignmentSchema.Fn(assignmentSchema.Fields.GUID) & ", " & assignmentSchema.Fn(assignmentSchema.Fields.SetMainGUID) & ")")
+			builder.AddRawSQLText("INSERT INTO " & assignmentSchema.TableName & "(" & assignmentSchema.Fn(assignmentSchema.Fields.GUID) & ", " & assignmentSchema.Fn(assignmentSchema.Fields.SetGUID) & ")")
 			builder.AddRawSQLText(" VALUES (")
 			builder.AddSQLParameter(assignmentSchema.Fn(assignmentSchema.Fields.GUID), assignmentGUID, DbType.Guid)
 			builder.AddRawSQLText(", ")
-			builder.AddSQLParameter(assignmentSchema.Fn(assignmentSchema.Fields.SetMainGUID), setMainGUID, DbType.Guid)
+			builder.AddSQLParameter(assignmentSchema.Fn(assignmentSchema.Fields.SetGUID), setMainGUID, DbType.Guid)
 			builder.AddRawSQLText(")")
 
 			dbCommand = builder.BuildDbCommand

@@ -11,7 +11,7 @@ Public Class AttachFileType
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New CAIRS.Common.Actions.AttachFileType, "Attach File Type")
 
-        helper.PrimarySortField = CAIRS.Common.Schema.AttachFileType.Fields.FileType.ToString
+        helper.PrimarySortField = CAIRS.Common.Schema.AttachFileType.Fields.Extension.ToString
         helper.SourceSchema = New CAIRS.Common.Schema.AttachFileType
         helper.Displays.InsertUpdate = "AttachFileType.InsertUpdate"
         helper.Displays.List = "AttachFileType.List"

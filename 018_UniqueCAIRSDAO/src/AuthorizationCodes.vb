@@ -37,7 +37,7 @@ Public Class AuthorizationCodes
     Private Shared Function GetSettings() As DAOBase.DAOBaseHelper
         Dim theSettings As New DAOBase.DAOBaseHelper(New CAIRS.Common.Actions.AuthorizationCodes, "Authorization Codes")
         theSettings.SourceSchema = New Common.Schema.AuthorizationCode()
-        theSettings.PrimarySortField = AuthorizationCode.Fields.AuthorizationCODE.ToString
+        theSettings.PrimarySortField = AuthorizationCode.Fields.Authorization_Code.ToString
         theSettings.Displays.InsertUpdate = "AuthorizationCode.InsertUpdate"
         theSettings.Displays.List = "AuthorizationCode.List"
         Return theSettings
@@ -75,7 +75,7 @@ Public Class AuthorizationCodes
         ' Only for inserts made by the external-data import: relabels the Organization column
         ' so it reads "Organization Name".
         If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-            CType(p_modelState.HashTable("DataSet"), DataSet).Tables(AuthorizationCode.TblName).Columns(AuthorizationCode.Fields.Organization.ToString).Caption = "Organization Name"
+            CType(p_modelState.HashTable("DataSet"), DataSet).Tables(AuthorizationCode.TblName).Columns(AuthorizationCode.Fields.OrganizationGUID.ToString).Caption = "Organization Name"
         End If
     End Sub
 
@@ -87,7 +87,7 @@ Public Class AuthorizationCodes
     Protected Overrides Sub DoInsert(ByVal p_modelState As ModelState)
         Dim dispUp As New DisplayBuilderHelper(p_modelState, Nothing, Nothing, Nothing)
         Dim mySet As DataSet = p_modelState.HashTable("DataSet")
-        If IsDatasetWithRows(mySet) Then
+        If ADOMod.IsDatasetWithRows(mySet) Then
             Dim drAdd As DataRow = mySet.Tables(0).Rows(0)
             DoInsert_ManageRandomAuthCode(drAdd)
         End If
@@ -109,7 +109,7 @@ Public Class AuthorizationCodes
     ''' </summary>
     Private Sub DoInsert_ManageRandomAuthCode(ByVal drAdd As DataRow)
         Dim schAuthCode As New AuthorizationCode
-        Dim codeField As String = schAuthCode.Fn(AuthorizationCode.Fields.AuthorizationCODE)
+        Dim codeField As String = schAuthCode.Fn(AuthorizationCode.Fields.Authorization_Code)
         Dim codeValue As String = drAdd.Item(codeField).ToString
         If codeValue = "Auto" Then
             Using autoNumberManager As New Generator
@@ -120,7 +120,7 @@ Public Class AuthorizationCodes
             If aInd > 0 Then
                 Dim prefix As String = Left(codeValue, aInd - 1)
                 Dim digitsAfterText As String = Mid(codeValue, aInd + 1) 'text specifying number of digits after 'a'
-                Dim maxlen As Integer = schAuthCode.DBFieldItem(AuthorizationCode.Fields.AuthorizationCODE).MaxLength
+                Dim maxlen As Integer = schAuthCode.DBFieldItem(AuthorizationCode.Fields.Authorization_Code).MaxLength
                 ' Caps the digit count so prefix plus digits fit the column. For example, with
                 ' max length 10, prefix "XY" and text "12", this gives Min(12, 8) = 8. A
                 ' prefix longer than the column makes this negative, which the next check
@@ -160,7 +160,7 @@ Public Class AuthorizationCodes
             builder.AddWhereClause()
             ' Keeps the parameter index so each attempt only swaps the candidate value into
             ' the same command.
-            Dim prefixParamIndex As Integer = builder.AddSQLExpression(AuthorizationCode.Fields.AUTHORIZATIONCODE.ToString, "=", String.Empty, System.Data.DbType.String).Value
+            Dim prefixParamIndex As Integer = builder.AddSQLExpression(AuthorizationCode.Fields.Authorization_Code.ToString, "=", String.Empty, System.Data.DbType.String).Value
             Using dbc = builder.BuildDbCommand(True)
 
                 Dim attemptCount As Integer = 0

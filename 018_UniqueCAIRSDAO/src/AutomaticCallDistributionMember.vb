@@ -12,7 +12,7 @@ Public Class AutomaticCallDistributionMember : Inherits DAOBase
         m_actionClass = New Common.Actions.AutomaticCallDistributionMember
         Dim result As New DAOBaseHelper(m_actionClass, "")
         result.ParentGuidFieldName = m_actionClass.DisplayList.ParentGUIDFieldName
-        result.SourceSchema = New Schema.AutomaticCallDistributionMember
+        result.SourceSchema = New Common.Schema.AutomaticCallDistributionMember
         result.Displays.InsertUpdate = "AutomaticCallDistributionMember.InsertUpdate"
         result.Displays.ListClass = m_actionClass.DisplayList
         Return result
@@ -36,12 +36,12 @@ Public Class AutomaticCallDistributionMember : Inherits DAOBase
         If Not p_modelState.HashTable.Contains("DataSet") Then Throw New ArgumentNullException("DataSet is a required field")
         Dim ds As DataSet = p_modelState.HashTable("DataSet")
         Dim dtDirLines As DataTable = ds.Tables("DirectoryLine")
-        Dim actionParameterSchema As Schema.AutomaticCallDistributionMember = m_settings.SourceSchema
+        Dim actionParameterSchema As Common.Schema.AutomaticCallDistributionMember = m_settings.SourceSchema
         Dim searchGroup As New Search.Group
         searchGroup.AddOperator(Search.SearchOperator.Or)
 
         For Each row As DataRow In dtDirLines.Rows
-            searchGroup.AddItemToSearch(New Search.Item(actionParameterSchema.Fn(Schema.AutomaticCallDistributionMember.Fields.DirectoryLineGuid), "=", row("GUID"), DbType.Guid))
+            searchGroup.AddItemToSearch(New Search.Item(actionParameterSchema.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.DirectoryLineGuid), "=", row("GUID"), DbType.Guid))
         Next
 
 

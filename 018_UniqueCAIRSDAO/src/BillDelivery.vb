@@ -117,13 +117,13 @@ Public Class BillDelivery
     ''' created on three dates gets RowNumber 1 on the newest.
     ''' </summary>
     Private Sub BuildListQuery_AddAccountStatusNoCTE(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema)
-        Dim accountNumberField As String = sch.AccountStatusManagement.Fn(AccountStatusManagement.Fields.AccountNumber, False)
-        Dim dateCreatedField As String = sch.AccountStatusManagement.Fn(AccountStatusManagement.Fields.DateCreated, False)
+        Dim accountNumberField As String = sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountNumber, False)
+        Dim dateCreatedField As String = sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.DateCreated, False)
         sqlBuilder.AddRawSQLText("(")
         sqlBuilder.AddSelectClause()
         sqlBuilder.AddRawSQLText(accountNumberField)
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(AccountStatusManagement.Fields.AccountStatusId, False))
+        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountStatusId, False))
         sqlBuilder.AddCommaToSQLText()
         Dim partitionFields As New List(Of String)
         partitionFields.Add(accountNumberField)
@@ -145,12 +145,12 @@ Public Class BillDelivery
         ' A constant false bit gives the grid a tickable Selected column. It is the only
         ' column left editable.
         fields.Add(DAODataCommand.SelectField.Create("CAST (0 AS BIT)", "Selected", SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanId, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), SQLAggregateFunction.None))
         ' COUNT_BIG counts the bills in each cycle and category group, shown as "Bills".
         fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, True), "Bills", SQLAggregateFunction.CountBig))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccountCategory.TableName,
-                                                              sch.BillingAccountCategory.Fn(BillingAccountCategory.Fields.Name, False), SQLAggregateFunction.None))
+                                                              sch.BillingAccountCategory.Fn(Schema.BillingAccountCategory.Fields.Name, False), SQLAggregateFunction.None))
         ' Shows the first due date as month name, a space, then the day, for example "March
         ' 5", with no year. The text keeps the DateFirstBillDue column name.
         Dim startDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.DateFirstBillDue, True)
@@ -160,7 +160,7 @@ Public Class BillDelivery
         fnStartMonth.DateName(DateInterval.Day, startDate)
         fields.Add(DAODataCommand.SelectField.Create(fnStartMonth.ToString(),
                                                               sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.
-                                                                                      BillingCyclePlan.Fields.DateFirstBillDue, False), SQLAggregateFunction.None))
+                                                                                      Schema.BillingCyclePlan.Fields.DateFirstBillDue, False), SQLAggregateFunction.None))
         Dim endDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.DateLastBillDue, True)
         Dim fnEndMonth As New DAOSqlFunction(New System.Text.StringBuilder)
         fnEndMonth.DateName(DateInterval.Month, endDate)
@@ -180,10 +180,10 @@ Public Class BillDelivery
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAccountId, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, True),
                                                      sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.OwnerBillNumber, False), SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.AccountNumber, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Name, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.FirstLine, False), SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanId, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), SQLAggregateFunction.None))
         ' Folder generation ids are shown under the folder name aliases. They are NULL when
         ' the left joins find no folder.
         fields.Add(DAODataCommand.SelectField.Create(sch.BillingAccountFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.GenerationId, True), sch.BillingAccountFolderAssoc.FnFakeAccountFolderName, SQLAggregateFunction.None))
@@ -205,7 +205,7 @@ Public Class BillDelivery
     ''' </summary>
     Private Sub BuildListQuery_AddFromClause(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema, ByVal forDetail As Boolean)
         sqlBuilder.AddFromClause()
-        sqlBuilder.AddInnerJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanId, False), sch.BillingCyclePlan.TableName, sch.BillingCyclePlan.Fn(BillingCyclePlan.Fields.BillingCyclePlanId, False), True, Nothing, False)
+        sqlBuilder.AddInnerJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), sch.BillingCyclePlan.TableName, sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.BillingCyclePlanId, False), True, Nothing, False)
         sqlBuilder.AddLeftOuterJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountNumber, False),
                                     sch.BillingAccountFolderAssoc.TableName, sch.BillingAccountFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.OwnerAccountNumber, False), False, Nothing, False)
         sqlBuilder.AddLeftOuterJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, False),
@@ -232,7 +232,7 @@ Public Class BillDelivery
         sqlBuilder.AddSelectClause()
         sqlBuilder.AddRawSQLText(sch.ClosedAccountCTE)
         sqlBuilder.AddRawSQLText(".")
-        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(AccountStatusManagement.Fields.AccountNumber, False))
+        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountNumber, False))
         sqlBuilder.AddFromClause()
         BuildListQuery_AddAccountStatusNoCTE(sqlBuilder, sch)
         sqlBuilder.AddRawSQLText(" AS ")
@@ -244,7 +244,7 @@ Public Class BillDelivery
         sqlBuilder.AddAndClause()
         sqlBuilder.AddRawSQLText(sch.ClosedAccountCTE)
         sqlBuilder.AddRawSQLText(".")
-        sqlBuilder.AddSQLExpression(sch.AccountStatusManagement.Fn(AccountStatusManagement.Fields.AccountStatusId, False), "=", CByte(2), DbType.Byte)
+        sqlBuilder.AddSQLExpression(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountStatusId, False), "=", CByte(2), DbType.Byte)
         sqlBuilder.AddRawSQLText(")")
     End Sub
 
@@ -267,15 +267,15 @@ Public Class BillDelivery
     ''' </summary>
     Private Sub BuildListQuery_AddGroupBy(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema)
         sqlBuilder.AddGroupByClause()
-        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanId, True))
+        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, True))
         sqlBuilder.AddCommaToSQLText()
         sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BillingAccountCategory.Fn(BillingAccountCategory.Fields.Name, True))
+        sqlBuilder.AddRawSQLText(sch.BillingAccountCategory.Fn(Schema.BillingAccountCategory.Fields.Name, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(BillingCyclePlan.Fields.DateFirstBillDue, True))
+        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateFirstBillDue, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(BillingCyclePlan.Fields.DateLastBillDue, True))
+        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateLastBillDue, True))
     End Sub
 
     Private Sub BuildListQuery_AddOrderByForSummary(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema,
@@ -284,7 +284,7 @@ Public Class BillDelivery
         ' Sorting uses the raw DateLastBillDue, so the order is by date, not by the formatted
         ' text.
         sortFields.Add(New DAODataCommand.SortItem(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, True)))
-        sortFields.Add(New DAODataCommand.SortItem(sch.BillingCyclePlan.Fn(BillingCyclePlan.Fields.DateLastBillDue, True)))
+        sortFields.Add(New DAODataCommand.SortItem(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateLastBillDue, True)))
         sqlBuilder.AddOrderByFromSortList(sortFields)
     End Sub
 
@@ -293,7 +293,7 @@ Public Class BillDelivery
         Dim sortFields As New List(Of DAODataCommand.SortItem)
         sortFields.Add(New DAODataCommand.SortItem(sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Name, True)))
         sortFields.Add(New DAODataCommand.SortItem(sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.FirstLine, True)))
-        sortFields.Add(New DAODataCommand.SortItem(sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.AccountNumber, True)))
+        sortFields.Add(New DAODataCommand.SortItem(sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number, True)))
         sqlBuilder.AddOrderByFromSortList(sortFields)
     End Sub
 

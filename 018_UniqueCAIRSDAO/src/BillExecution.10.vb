@@ -136,7 +136,7 @@ Partial Friend Class BillExecution
 #Region " Prevalidation for bill "
 
         Private Sub SetPreviousStatementBalance(ByVal newRecord As BillHistoryRecord, ByVal lastRecord As BillHistoryRecord)
-            Dim accountType As BillingAccount.Account_Type
+            Dim accountType As Common.Schema.BillingAccount.Account_Type
             Using accTypeLoader As New AccountTypeLoader
                 accountType = accTypeLoader.LoadAccountType(newRecord.BillingAccountGUID)
             End Using
@@ -147,7 +147,7 @@ Partial Friend Class BillExecution
 
             ' Only Official accounts read the reset settings; other types always carry the
             ' balance forward.
-            If accountType = BillingAccount.Account_Type.Official Then
+            If accountType = Common.Schema.BillingAccount.Account_Type.Official Then
 
 
                 Using settingloader As New Common.Helpers.DAOCore.Setting.System.LoadValueByName
@@ -212,7 +212,7 @@ Partial Friend Class BillExecution
 
                 '' get account type
                 Using accTypeLoader As New AccountTypeLoader(dataArgs)
-                    Dim staccountType As BillingAccount.Account_Type = accTypeLoader.LoadAccountType(newRecord.BillingAccountGUID)
+                    Dim staccountType As Common.Schema.BillingAccount.Account_Type = accTypeLoader.LoadAccountType(newRecord.BillingAccountGUID)
                     Dim loader As New CyclePlanLoader(manager)
                     loader.AccountType = staccountType
                     Dim plan As BillingCyclePlan = loader.Load(connection)
@@ -226,7 +226,7 @@ Partial Friend Class BillExecution
                     newRecord.AccountType = staccountType
 
 
-                    If staccountType = BillingAccount.Account_Type.Official Then
+                    If staccountType = Common.Schema.BillingAccount.Account_Type.Official Then
                         newRecord.FiscalYearRange.StartDate = plan.GetFiscalYearStartDate(newRecord.FiscalYear)
                         newRecord.FiscalYearRange.EndDate = plan.GetFiscalYearEndDate(newRecord.FiscalYear)
                         ' A bill that ends before its fiscal year starts is rejected. The
@@ -344,7 +344,7 @@ Partial Friend Class BillExecution
             End If
 
             If canRun Then
-                newRecord.AccountStatus = BillingAccount.Status.Closed
+                newRecord.AccountStatus = Common.Schema.BillingAccount.Status.Closed
 
                 '' check for pending payments or adjustments
                 Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
@@ -381,7 +381,7 @@ Partial Friend Class BillExecution
                 Throw New UniqueBillingCanNotRunException("Bills cannot run for closed accounts unless that account has pending payments or adjustments.")
 
             Else
-                newRecord.AccountStatus = BillingAccount.Status.Active
+                newRecord.AccountStatus = Common.Schema.BillingAccount.Status.Active
             End If
 
         End Sub

@@ -268,7 +268,7 @@ Friend Partial Class BillExecution
             ' bill's fiscal year are not picked up and keep a NULL BillingExecutionGUID. This
             ' clause ends in AND, so it must come before the account test.
             If Not allowPriorFiscalYearUnbilledCharges Then
-                If newBillRecord.AccountType = BillingAccount.Account_Type.OFFICIAL Then
+                If newBillRecord.AccountType = Common.Schema.BillingAccount.Account_Type.OFFICIAL Then
                     sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallStartDateTime, False), ">=", CType(newBillRecord.FiscalYearRange, IDateRange).StartDate, DbType.DateTime)
                     sqlBuilder.AddRawSQLText(" AND ")
                 End If

@@ -486,7 +486,7 @@ Partial Class BillExecution
         ''' <summary>
         ''' This does nothing when no process manager is set. The default level is Info.
         ''' </summary>
-        Public Sub LogUpdateMessage(additionalInformation As String, Optional minimumLevel As ServiceManagerLogging.NotificationLevel = ServiceManagerLogging.NotificationLevel.Info)
+        Public Sub LogUpdateMessage(additionalInformation As String, Optional minimumLevel As ServiceManagerLogging.NotificationLevel = ServiceManagerLogging.NotificationLevel.Standard)
             If Not (m_processManager Is Nothing) Then
                 m_processManager.UpdateMessage(additionalInformation, minimumLevel)
             End If

@@ -404,7 +404,7 @@ Partial Class BillExecution
             ' An empty list bills nothing and logs nothing.
             If lstOneTime.Any = False Then Return
 
-            LogUpdateMessage("Billing one time charges.", Table.ServiceManagerLogging.NotificationLevel.Info)
+            LogUpdateMessage("Billing one time charges.", Table.ServiceManagerLogging.NotificationLevel.Standard)
             Dim chkduration As Stopwatch = Stopwatch.StartNew
 
             For Each objItem As DTOView.EquipmentServiceItemAssignedList.DTOBasic In lstOneTime
@@ -448,7 +448,7 @@ Partial Class BillExecution
                 LogUpdateMessage($"Billing one time charges - finished record - took {itemDuration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Debug)
             Next
             chkduration.Stop()
-            LogUpdateMessage($"Billing one time charges finished in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Info)
+            LogUpdateMessage($"Billing one time charges finished in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Standard)
 
         End Sub
         ''' <summary>

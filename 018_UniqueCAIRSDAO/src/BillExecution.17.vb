@@ -128,23 +128,23 @@ Partial Friend Class BillExecution
                                         ' must be non-null for every returned row.
                                         Dim price = dataReader.GetDecimal(dictItem.Value)
                                         lstChargeDecimals.Add(price)
-                                        objRow.AddValue(price.ToString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                                        objRow.AddValue(price.ToString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                                     Case "Reimbursable Charge", "Charge"
                                         Dim price = dataReader.GetDecimal(dictItem.Value)
                                         lstChargeDecimals.Add(price)
-                                        objRow.AddValue(price.ToString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                                        objRow.AddValue(price.ToString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                                     Case "Mission Funded Charge"
                                         Dim missionPrice = dataReader.GetDecimal(dictItem.Value)
                                         lstMissionChargeDecimals.Add(missionPrice)
-                                        objRow.AddValue(missionPrice.ToString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                                        objRow.AddValue(missionPrice.ToString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                                     ' The key here is the column name produced by
                                     ' CreateMatching for ServiceDate. GetDateTime throws on
                                     ' DBNull, so ServiceDate must be non-null.
                                     Case schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.ServiceDate)
                                         Dim serviceDate = dataReader.GetDateTime(dictItem.Value)
-                                        objRow.AddValue(serviceDate.ToShortDateString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Date)
+                                        objRow.AddValue(serviceDate.ToShortDateString, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                                     Case Else
-                                        objRow.AddValue(dataReader.GetValue(dictItem.Value), Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Date)
+                                        objRow.AddValue(dataReader.GetValue(dictItem.Value), Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                                 End Select
                             Next
                         End While
@@ -153,7 +153,7 @@ Partial Friend Class BillExecution
                         objRow = AddTotalRowFromListToXLSX(workSheet, lstChargeDecimals, TotalType.Cost, 0, 1)
                         ' Appends the mission-funded sum to the cost row, so it lands in the
                         ' cell right after the cost total.
-                        objRow.AddValue(lstMissionChargeDecimals.Sum, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                        objRow.AddValue(lstMissionChargeDecimals.Sum, Unique.Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                         ' This must run after the cost row is written. Merging first would
                         ' make the cost total include mission-funded amounts. Example: charges
                         ' 10 and 20 with mission 5 give a cost row of 30 and 5, then a grand

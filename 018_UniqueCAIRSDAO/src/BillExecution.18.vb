@@ -230,7 +230,7 @@ Partial Friend Class BillExecution
                 ' Corporate accounts get no mission-funded summary and no breakdown by
                 ' organization or extension; the detail sections run in the same order for
                 ' both account types.
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.OCPCorporate Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.OCPCorporate Then
                     ExportToReportObject_DoExport_AccountSummary()
                     ExportToReportObject_DoExport_OneTimeCharges()
                     ExportToReportObject_DoExport_RecurringCharges()
@@ -296,7 +296,7 @@ Partial Friend Class BillExecution
             ' Corporate accounts use the plain titles; every other account type keeps the
             ' reimbursable wording.
             If m_helpBillRecord IsNot Nothing Then
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.OCPCorporate Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.OCPCorporate Then
                     titleReimbursableChargeSummary = "Charge Summary"
                     titlePreviousBalance = "Previous Balance"
                     titleOneTimeCharges = "One-Time Charges"
@@ -353,7 +353,7 @@ Partial Friend Class BillExecution
 
                 ' From here on m_helpBillRecord and m_billWithBalance are dereferenced
                 ' directly.
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.OCPCorporate Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.OCPCorporate Then
 
 
 
@@ -417,7 +417,7 @@ Partial Friend Class BillExecution
                     totalCharges += m_billWithBalance.TotalAdjustmentCharge.Value
                 End If
 
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.OCPCorporate Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.OCPCorporate Then
                     ' Corporate amount due is balance after payments plus charges plus
                     ' adjustments, with no sign flip.
                     AddRowToGrid(gridDoc, New GridDocCell() {New GridDocCell(titleReimbursableDue, styleBold), New GridDocCell(Format(totalPrevBalAfterPayments + totalCharges, Me.GetLocalCurrencyFormat), styleBold, Infragistics.Documents.Report.ContentAlignment.Right)})

@@ -47,7 +47,7 @@ Partial Class BillExecution
             End If
             ' The bill history filter is always added, so the sum never spans more than the
             ' current bill.
-            searchGroup.AddItemToSearch(New Item(fnBillHistGuid, "=", Me.m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.NoFunction))
+            searchGroup.AddItemToSearch(New Item(fnBillHistGuid, "=", Me.m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 
             cmdBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
 
@@ -150,23 +150,23 @@ Partial Class BillExecution
             Dim sch As New AccountsPendingStatusChange
             ' Rows are ordered by pending change date, so the first row after sorting is the
             ' one shown.
-            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(BillingAccount.Fields.BillingAccountGUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.NoFunction), True, " ORDER BY " & sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate), 1, "*", Nothing, False)
+            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(BillingAccount.Fields.BillingAccountGUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, " ORDER BY " & sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate), 1, "*", Nothing, False)
 
             If Not ADOMod.IsDataTableWithRows(dt) Then Return
 
             With dt.Rows(0)
-                Dim pendingStatus As BillingAccount.Status = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.StatusPending))
+                Dim pendingStatus As Schema.BillingAccount.Status = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.StatusPending))
                 Dim pendingStatusDate As Date = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate))
                 Dim pendingDescription As String
 
                 Select Case pendingStatus
                     ' Closed and NotStarted both display as a reopen date. Any status not
                     ' listed falls back to its enum name followed by " date: ".
-                    Case BillingAccount.Status.Closed, BillingAccount.Status.NotStarted
+                    Case Schema.BillingAccount.Status.Closed, Schema.BillingAccount.Status.NotStarted
                         pendingDescription = "Reopen date: "
-                    Case BillingAccount.Status.Frozen
+                    Case Schema.BillingAccount.Status.Frozen
                         pendingDescription = "Suspend date: "
-                    Case BillingAccount.Status.Rotation
+                    Case Schema.BillingAccount.Status.Rotation
                         pendingDescription = "Rotation date: "
                     Case Else
                         pendingDescription = pendingStatus.ToString + " date: "
@@ -196,7 +196,7 @@ Partial Class BillExecution
                     AddRichTextLine(myText, "<b>Organization</b>    " & Me.m_orgsForAccount)
                 End If
                 Dim totalBal As Decimal = Me.ReturnTotalBalance()
-                If (Me.m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.Contract) Then
+                If (Me.m_helpBillRecord.Values.AccountType = Schema.BillingAccount.Account_Type.Contract) Then
                     ' Contract accounts never show a negative amount due. A balance of -25.00
                     ' prints as $0.00.
                     If (totalBal <= 0) Then totalBal = 0
@@ -428,10 +428,10 @@ Partial Class BillExecution
             Dim isClosed As Boolean
 
             If Not Me.m_isOverlayPreview Then
-                Dim status As BillingAccount.Status? = Me.AccountStatus
+                Dim status As Schema.BillingAccount.Status? = Me.AccountStatus
                 If status.HasValue Then
                     status = Me.AccountStatus
-                    isClosed = CType(status, BillingAccount.Status?) = BillingAccount.Status.Closed
+                    isClosed = CType(status, Schema.BillingAccount.Status?) = Schema.BillingAccount.Status.Closed
                 Else
                     isClosed = False
                 End If
@@ -539,7 +539,7 @@ Partial Class BillExecution
 
         Private Function GetSubscriberByBillingAccountGUID() As DataTable
             Dim sch As New Schema.View.SubscriberBillingAccountView
-            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.NoFunction), True, Nothing, 0, "*", Nothing, False)
+            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, Nothing, 0, "*", Nothing, False)
             Return dt
         End Function
 
@@ -596,7 +596,7 @@ Partial Class BillExecution
 
         Private Function GetAccountBalanceCompleteDataTable() As DataTable
             Dim sch As New Schema.View.AccountBalanceUnofficialComplete
-            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.FnOverdue(Schema.View.AccountOverdueBalance.AdditionalFields.BilledHistoryGUID), "=", Me.m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.NoFunction), True, Nothing, 0, "*", Nothing, False)
+            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.FnOverdue(Schema.View.AccountOverdueBalance.AdditionalFields.BilledHistoryGUID), "=", Me.m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, Nothing, 0, "*", Nothing, False)
             Return dt
         End Function
 

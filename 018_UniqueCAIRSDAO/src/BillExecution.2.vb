@@ -49,8 +49,8 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 	Private Sub AddMissingBilledHistoryRecords_AddStandardSet(
 ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
-		Dim daoMgr As DAOCore.IDAOManager = DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing)
-		Dim cmdBuilder As DAOCore.ICommandBuilder = daoMgr.CreateCommandBuilder
+		Dim daoMgr As CoreBase.Root.DAOCore.IDAOManager = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing)
+		Dim cmdBuilder As CoreBase.Root.DAOCore.ICommandBuilder = daoMgr.CreateCommandBuilder
 
 		Dim schAssoc As New Schema.BilledAssignmentStandardSetDeviceAssoc
 		Dim schSetDevice As New Schema.StandardSetDevice
@@ -66,14 +66,14 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.Append("OUTERCROSS", New Object() {})
 		cmdBuilder.Append(".", New Object() {})
-		cmdBuilder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building, False))
+		cmdBuilder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building_Name, False))
 		cmdBuilder.AddRawSQLText(" FROM ")
 		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schSetDevice.TableName, schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		' OUTER APPLY keeps set devices that have no assignment. For those rows the building
 		' column is null.
 		cmdBuilder.AddOuterApplyClause()
 		cmdBuilder.Append(" (SELECT TOP (1) ", New Object() {})
-		cmdBuilder.Append(schBuilding.Fn(Schema.Building.Fields.Building, True), New Object() {})
+		cmdBuilder.Append(schBuilding.Fn(Schema.Building.Fields.Building_Name, True), New Object() {})
 		cmdBuilder.AddFromClause()
 		cmdBuilder.AddLeftOuterJoin(schAssignment.TableName, schAssignment.Fn(Schema.Assignment.Fields.PrimaryKey, False), schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetDevice, False), True, Nothing, False)
 		cmdBuilder.AddLeftOuterJoin(schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetBldgGUIDS, False), schBuilding.TableName, schBuilding.Fn(Schema.Building.Fields.PrimaryKey, False), False, Nothing, False)
@@ -93,7 +93,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		Using cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
 			Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
 			' The building from the first assignment is passed in the site position.
-			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.BILocation, False)).Ordinal, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schBuilding.Fn(Schema.Building.Fields.Building, False)).Ordinal, -1)
+			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.BILocation, False)).Ordinal, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schBuilding.Fn(Schema.Building.Fields.Building_Name, False)).Ordinal, -1)
 		End Using
 	End Sub
 

@@ -24,7 +24,7 @@ Friend Partial Class BillExecution
     Inherits DAOBase
     Private Partial Class BillCycleHelper
         Implements System.IDisposable
-        Private m_accountType As BillingAccount.Account_Type
+        Private m_accountType As Schema.BillingAccount.Account_Type
         Private DefaultBillStartDate As Date
         Private disposedValue As Boolean = False        ' To detect redundant calls
 
@@ -48,7 +48,7 @@ Friend Partial Class BillExecution
             Return m_myDAO.DoSelectWithoutDisplay(SchCycle.TableName, searchCycle, True, " ORDER BY " & SchCycle.Fn(BillingCyclePlan.Fields.StartDayMonth, False), 0, "*", Nothing, False)
         End Function
 
-        Public ReadOnly Property AccountType() As BillingAccount.Account_Type
+        Public ReadOnly Property AccountType() As Schema.BillingAccount.Account_Type
             Get
                 Return m_accountType
             End Get
@@ -105,17 +105,17 @@ Friend Partial Class BillExecution
                 ' Starting from OPEN means that when the first change in the table is already
                 ' later than the next start date, the walk stops without a match and billing
                 ' goes on.
-                Dim previousStatus As BillingAccount.Status = BillingAccount.Status.OPEN
+                Dim previousStatus As Schema.BillingAccount.Status = Schema.BillingAccount.Status.OPEN
                 Dim previousEffectiveDate As Date
 
                 Dim isPriorToNextBilledFrDate As Boolean = False
 
                 For Each dr As DataRow In dtManageAcct.Rows
                     Dim effectiveDate As Date = CDate(dr(effectiveDateColOrdinal))
-                    Dim dcStatus As BillingAccount.Status = CType(CByte(dr(statusOrdinal)), BillingAccount.Status)
+                    Dim dcStatus As Schema.BillingAccount.Status = CType(CByte(dr(statusOrdinal)), Schema.BillingAccount.Status)
 
                     ' Memorial marks are ignored and never change the status used below.
-                    If dcStatus = BillingAccount.Status.Memorial_Mark Then
+                    If dcStatus = Schema.BillingAccount.Status.Memorial_Mark Then
                         Continue For
                     End If
 
@@ -124,9 +124,9 @@ Friend Partial Class BillExecution
                         effectiveDate = MakeDateWithNewYear(effectiveDate, effectiveDate.Year)
 
                         'DESC: If we were on an open record or had not yet found a record we must break out because we are now in the future and have found no record
-                        If previousStatus = BillingAccount.Status.OPEN Then
+                        If previousStatus = Schema.BillingAccount.Status.OPEN Then
                             Exit For
-                        ElseIf dcStatus = BillingAccount.Status.OPEN Then
+                        ElseIf dcStatus = Schema.BillingAccount.Status.OPEN Then
                             nextBillDateData.NextStartDate = effectiveDate
                             isPriorToNextBilledFrDate = True
                         End If
@@ -145,7 +145,7 @@ Friend Partial Class BillExecution
                 ' The status of the last row kept decides the outcome. A closed or suspended
                 ' account gets no bill.
                 If Not drMatch Is Nothing Then 'DAY-OF then check new status to see if we should be billing this account id
-                    If previousStatus = BillingAccount.Status.CLOSED OrElse previousStatus = BillingAccount.Status.SUSPENDED Then
+                    If previousStatus = Schema.BillingAccount.Status.CLOSED OrElse previousStatus = Schema.BillingAccount.Status.SUSPENDED Then
                         Progress.IncTotalClosedOrSuspended()
                         Progress.LogAccountForBillCycle(bacGuid, previousStatus.ToString, String.Empty, String.Empty, False)
                         Return Nothing

@@ -18,15 +18,15 @@ Partial Friend Class BillExecution
             ' Only Commercial accounts get plain captions. Every other account type gets the
             ' "Reimbursable" wording.
             If accountType = Schema.BillingAccount.Account_Type.Commercial Then
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledOneTimeCharges.ToString, "One-Time Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledRecurringCharges.ToString, "Recurring Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledUsageCharges.ToString, "Call Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.TotalLocalCharges.ToString, "Charges")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_OneTime_Charge.ToString, "One-Time Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Recurring_Charge.ToString, "Recurring Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Call_Charge.ToString, "Call Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Call_Charge.ToString, "Charges")
             Else
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledOneTimeCharges.ToString, "Reimbursable One-Time Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledRecurringCharges.ToString, "Reimbursable Recurring Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledUsageCharges.ToString, "Reimbursable Call Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.TotalLocalCharges.ToString, "Reimbursable Charges")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_OneTime_Charge.ToString, "Reimbursable One-Time Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Recurring_Charge.ToString, "Reimbursable Recurring Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Call_Charge.ToString, "Reimbursable Call Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Call_Charge.ToString, "Reimbursable Charges")
             End If
             ' The mission-funded captions apply to every account type.
             SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledMissionOneTimeCharges.ToString, "Mission Funded One-Time Charge")
@@ -72,13 +72,13 @@ Partial Friend Class BillExecution
 
         builder.AddRawSQLText("SELECT ")
 
-        builder.AddRawSQLText(tableBillingAccount.Fn(Schema.BillingAccount.Fields.AccountNumber, True))
+        builder.AddRawSQLText(tableBillingAccount.Fn(Schema.BillingAccount.Fields.Account_Number, True))
 
         builder.AddCommaToSQLText()
         builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.CertifiedBy))
 
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.CertifiedDate))
+        builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.Certified_Date))
 
         builder.AddCommaToSQLText()
         builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.CertifiedComments))
@@ -87,7 +87,7 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.BillerOrG2G))
 
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.FK_BilledHistoryGUID, True))
+        builder.AddRawSQLText(tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID, True))
 
         builder.AddCommaToSQLText()
         builder.AddRawSQLText(tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.FK_BillingConsolidationGUID, True))
@@ -98,17 +98,17 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(Utilities.ADOMod.SqlFieldNameAs(tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), tableBillingAccount.TableName, "BillingAccountGUID"))
 
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, True))
+        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, True))
 
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillToDate, True))
+        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_To_Date, True))
 
         builder.AddRawSQLText(" FROM ")
         ' Certified bills join to billed history only through the association table. A bill
         ' with no association row is not returned.
         builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(view.ViewName, view.Fn(Schema.View.BillingCertifiedBillsList.Fields.GUID), tableBilledHistoryCertifyAssoc.TableName, tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.FK_BillingConsolidationGUID, False), True, Nothing, False))
-        builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(tableBilledHistoryCertifyAssoc.TableName, tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.FK_BilledHistoryGUID, False), tableBilledHistory.TableName, tableBilledHistory.Fn(Schema.BilledHistory.Fields.GUID, False), False, Nothing, False))
-        builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(tableBilledHistory.TableName, tableBilledHistory.Fn(Schema.BilledHistory.Fields.AccountGUID, False), tableBillingAccount.TableName, tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), False, Nothing, False))
+        builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(tableBilledHistoryCertifyAssoc.TableName, tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID, False), tableBilledHistory.TableName, tableBilledHistory.Fn(Schema.BilledHistory.Fields.GUID, False), False, Nothing, False))
+        builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(tableBilledHistory.TableName, tableBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False), tableBillingAccount.TableName, tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), False, Nothing, False))
 
 
         builder.AddRawSQLText(" WHERE ")
@@ -146,11 +146,11 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(tableBilledHistory.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(tableBilledHistory.Fn(Schema.BilledHistory.Fields.AccountGUID, False), "=", AccountGUID, DbType.Guid)
+        builder.AddSQLExpression(tableBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False), "=", AccountGUID, DbType.Guid)
         builder.AddRawSQLText(" AND (")
         ' BETWEEN includes both ends, and only the date part of each bound is used. A bill-to
         ' date with a time on EndDate falls outside the range.
-        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillToDate, False) & " BETWEEN '" & StartDate.ToShortDateString() & "' AND '" & EndDate.ToShortDateString() & "')")
+        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_To_Date, False) & " BETWEEN '" & StartDate.ToShortDateString() & "' AND '" & EndDate.ToShortDateString() & "')")
 
         Dim cmd As DbCommand = builder.BuildDbCommand(True)
 
@@ -163,11 +163,11 @@ Partial Friend Class BillExecution
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
 
         Dim tableConsolidatedCharges As New Schema.View.PortalConsolidatedCharges
-        Dim billDateObj As Object = p_modelState.HashTable(Schema.View.PortalConsolidatedCharges.Fields.BillingPeriodTo.ToString())
+        Dim billDateObj As Object = p_modelState.HashTable(Schema.View.PortalConsolidatedCharges.Fields.Bill_To_Date.ToString())
         ' CDate of a missing key gives the default Date, which equals DateTime.MinValue. In
         ' that case only the account-number filter below applies.
         Dim billDate As DateTime = CDate(billDateObj)
-        Dim accountNumberObj As Object = p_modelState.HashTable(Schema.View.PortalConsolidatedCharges.Fields.AccountNumber.ToString())
+        Dim accountNumberObj As Object = p_modelState.HashTable(Schema.View.PortalConsolidatedCharges.Fields.Account_Number.ToString())
         Dim accountNumber As String = CStr(accountNumberObj)
 
         Dim ds As New DataSet
@@ -184,12 +184,12 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(tableConsolidatedCharges.ViewName)
         builder.AddRawSQLText(" WHERE ")
         If billDate <> DateTime.MinValue Then
-            builder.AddSQLExpression(tableConsolidatedCharges.Fn(Schema.View.PortalConsolidatedCharges.Fields.BillingPeriodTo, False), "=", billDate, DbType.Date)
+            builder.AddSQLExpression(tableConsolidatedCharges.Fn(Schema.View.PortalConsolidatedCharges.Fields.Bill_To_Date, False), "=", billDate, DbType.Date)
             ' " AND " is added only when the date filter is present, so the WHERE clause stays
             ' well formed when the date is absent.
             builder.AddRawSQLText(" AND ")
         End If
-        builder.AddSQLExpression(tableConsolidatedCharges.Fn(Schema.View.PortalConsolidatedCharges.Fields.AccountNumber, False), "=", accountNumber, DbType.String)
+        builder.AddSQLExpression(tableConsolidatedCharges.Fn(Schema.View.PortalConsolidatedCharges.Fields.Account_Number, False), "=", accountNumber, DbType.String)
 
         adapter.SelectCommand = builder.BuildDbCommand(True)
         adapter.SelectCommand.Connection = connection
@@ -237,21 +237,21 @@ Partial Friend Class BillExecution
         ' Style 7 gives "Mon dd, yy", e.g. "Nov 15, 23". The result is text, so sorting it
         ' does not follow date order.
         builder.AddRawSQLText(" CONVERT(VARCHAR(25),")
-        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, False) & ",7) AS BillFromDate ")
+        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, False) & ",7) AS BillFromDate ")
         builder.AddCommaToSQLText()
         builder.AddRawSQLText(" CONVERT(VARCHAR(25),")
-        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillToDate, False) & ",7) AS BillToDate ")
+        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_To_Date, False) & ",7) AS BillToDate ")
         ' FiscalYear is a federal-style year starting in October. The first datediff is 10
         ' minus the month of the bill-from date (with the string read as October 1), so it is
         ' zero or less only for October to December, and those months count toward the next
         ' year. The second datediff is 12 minus the month, always 0 to 11, so it holds for
         ' every date. Example: 2023-11-15 gives 10-11 = -1, so FY 2024; 2023-09-30 gives 1, so
         ' FY 2023.
-        builder.AddRawSQLText(String.Format(", case when datediff(mm, {0}, cast('10/01/' + cast(year({0}) as nvarchar(4)) as datetime)) <= 0 and datediff(mm, {0}, cast('12/31/' + cast(year({0}) as nvarchar(4)) as datetime)) >= -92 then year({0}) + 1 else year({0}) end as {1} ", tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, True), "FiscalYear"))
+        builder.AddRawSQLText(String.Format(", case when datediff(mm, {0}, cast('10/01/' + cast(year({0}) as nvarchar(4)) as datetime)) <= 0 and datediff(mm, {0}, cast('12/31/' + cast(year({0}) as nvarchar(4)) as datetime)) >= -92 then year({0}) + 1 else year({0}) end as {1} ", tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, True), "FiscalYear"))
 
         builder.AddRawSQLText(" FROM " & tableBilledHistory.TableName)
         builder.AddRawSQLText(" INNER JOIN " & tableBillingAccount.TableName)
-        builder.AddRawSQLText(" ON " & tableBilledHistory.Fn(Schema.BilledHistory.Fields.AccountGUID, False))
+        builder.AddRawSQLText(" ON " & tableBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False))
         builder.AddRawSQLText(" = " & tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True))
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True), " = ", tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), AccountGuid, DbType.Guid, True)
@@ -309,15 +309,15 @@ Partial Friend Class BillExecution
         ' month abbreviation. The month comes from the bill-to date and the year from the
         ' bill-from date, e.g. to 2024-01-05 and from 2023-12-06 give "Jan 2023".
         builder.AddRawSQLText(" rtrim(left(CONVERT(VARCHAR(25),")
-        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillToDate, True) & ", 7), 4)) + ' ' + convert(varchar(4), year(" & tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, True) & ")) AS BillDate ")
+        builder.AddRawSQLText(tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_To_Date, True) & ", 7), 4)) + ' ' + convert(varchar(4), year(" & tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, True) & ")) AS BillDate ")
         ' Same fiscal-year rule as Do_GetBillingPeriod: bill-from dates in October to December
         ' count toward the next year, e.g. 2023-10-01 gives FY 2024.
-        builder.AddRawSQLText(String.Format(", case when datediff(mm, {0}, cast('10/01/' + cast(year({0}) as nvarchar(4)) as datetime)) <= 0 and datediff(mm, {0}, cast('12/31/' + cast(year({0}) as nvarchar(4)) as datetime)) >= -92 then year({0}) + 1 else year({0}) end as {1} ", tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, True), "FiscalYear"))
-        builder.AddRawSQLText(String.Format(", year({0}) as [Year], month({0}) as [Month] ", tableBilledHistory.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, True)))
+        builder.AddRawSQLText(String.Format(", case when datediff(mm, {0}, cast('10/01/' + cast(year({0}) as nvarchar(4)) as datetime)) <= 0 and datediff(mm, {0}, cast('12/31/' + cast(year({0}) as nvarchar(4)) as datetime)) >= -92 then year({0}) + 1 else year({0}) end as {1} ", tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, True), "FiscalYear"))
+        builder.AddRawSQLText(String.Format(", year({0}) as [Year], month({0}) as [Month] ", tableBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, True)))
 
         builder.AddRawSQLText(" FROM " & tableBilledHistory.TableName)
         builder.AddRawSQLText(" INNER JOIN " & tableBillingAccount.TableName)
-        builder.AddRawSQLText(" ON " & tableBilledHistory.Fn(Schema.BilledHistory.Fields.AccountGUID, False))
+        builder.AddRawSQLText(" ON " & tableBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False))
         builder.AddRawSQLText(" = " & tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True))
 
         Dim search As Utilities.Search.Group = CType(p_modelState.HashTable("SearchController_SearchGroup"), Utilities.Search.Group)
@@ -424,7 +424,7 @@ Partial Friend Class BillExecution
         ' Same fiscal-year rule as the billing-period queries, applied to each bill-from date.
         ' DISTINCT collapses it to one row per year, e.g. bills from 2023-11 and 2024-03 both
         ' give 2024.
-        billedHistoryBuilder.AddRawSQLText(String.Format("select distinct case when datediff(mm, {0}, cast('10/01/' + cast(year({0}) as nvarchar(4)) as datetime)) <= 0 and datediff(mm, {0}, cast('12/31/' + cast(year({0}) as nvarchar(4)) as datetime)) >= -92 then year({0}) + 1 else year({0}) end as {2} from {1}", billedHistoryTable.Fn(Schema.BilledHistory.Fields.InvoiceBillFromDate, False), billedHistoryTable.TableName, "FiscalYear"))
+        billedHistoryBuilder.AddRawSQLText(String.Format("select distinct case when datediff(mm, {0}, cast('10/01/' + cast(year({0}) as nvarchar(4)) as datetime)) <= 0 and datediff(mm, {0}, cast('12/31/' + cast(year({0}) as nvarchar(4)) as datetime)) >= -92 then year({0}) + 1 else year({0}) end as {2} from {1}", billedHistoryTable.Fn(Schema.BilledHistory.Fields.Bill_From_Date, False), billedHistoryTable.TableName, "FiscalYear"))
 
         Dim accountListTable As DataTable = CType(modState.HashTable("AccountList"), DataTable)
         Dim accountNumberParams As List(Of DbParameter) = New List(Of DbParameter)
@@ -434,13 +434,13 @@ Partial Friend Class BillExecution
         If accountListTable.Rows.Count > 0 Then
             Dim addComma As Boolean = False
 
-            billedHistoryBuilder.AddRawSQLText(String.Format(" where {0} in (", billedHistoryTable.Fn(Schema.BilledHistory.Fields.AccountGUID, False)))
+            billedHistoryBuilder.AddRawSQLText(String.Format(" where {0} in (", billedHistoryTable.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False)))
             For index As Integer = 0 To accountListTable.Rows.Count - 1
                 If addComma Then billedHistoryBuilder.AddRawSQLText(", ")
                 Dim accountRow As DataRow = accountListTable.Rows(index)
                 ' The row index is appended to the parameter name so each account GUID gets a
                 ' distinct parameter.
-                billedHistoryBuilder.AddSQLParameter(String.Format("{0}{1}", billedHistoryTable.Fn(Schema.BilledHistory.Fields.AccountGUID, False), index), accountRow.Item("GUID"), DbType.Guid)
+                billedHistoryBuilder.AddSQLParameter(String.Format("{0}{1}", billedHistoryTable.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False), index), accountRow.Item("GUID"), DbType.Guid)
                 addComma = True
             Next
 
@@ -477,11 +477,11 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText("SELECT DISTINCT ")
         ' This reads the stored FiscalYear column. The other queries in this class compute the
         ' fiscal year from the bill-from date.
-        builder.AddRawSQLText(billedHistoryTable.Fn(Schema.BilledHistory.Fields.FiscalYear, False))
+        builder.AddRawSQLText(billedHistoryTable.Fn(Schema.BilledHistory.Fields.Fiscal_Year, False))
         builder.AddRawSQLText(" FROM " & billedHistoryTable.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(billedHistoryTable.Fn(Schema.BilledHistory.Fields.AccountGUID, False), " = ", billedHistoryTable.Fn(Schema.BilledHistory.Fields.AccountGUID, False), billingAccountGuid, DbType.Guid, True)
-        builder.AddRawSQLText(" ORDER BY " & billedHistoryTable.Fn(Schema.BilledHistory.Fields.FiscalYear, False) & " DESC ")
+        builder.AddSQLExpression(billedHistoryTable.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False), " = ", billedHistoryTable.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
+        builder.AddRawSQLText(" ORDER BY " & billedHistoryTable.Fn(Schema.BilledHistory.Fields.Fiscal_Year, False) & " DESC ")
         Return builder.BuildDbCommand(True)
     End Function
 

@@ -162,7 +162,7 @@ Partial Friend Class BillExecution
         Dim shouldRunClassic As Boolean
         Dim shouldRunDynamic As Boolean
 
-        Using loadSetting As New DAOCore.Setting.System.LoadValueByName
+        Using loadSetting As New Helpers.DAOCore.Setting.System.LoadValueByName
             strMethodValue = loadSetting.GetValue("Official Billing System")
 
             'CAIRS-6211 - 2018-04-24 - Cairs now checks for Dynamic Billing System before deciding to use Classic Menus.
@@ -215,9 +215,9 @@ Partial Friend Class BillExecution
                 ' the remaining methods for that row and its record-number increment.
                 Try
                     helpDeliver.CurrentRow = objRow
-                    DeliverBill_CheckAndSendIfNeeded(p_modelState, helpDeliver, settings, BillingAccount.DeliveryMethod.Mail_Only, processManager)
-                    DeliverBill_CheckAndSendIfNeeded(p_modelState, helpDeliver, settings, BillingAccount.DeliveryMethod.Email_Only, processManager)
-                    DeliverBill_CheckAndSendIfNeeded(p_modelState, helpDeliver, settings, BillingAccount.DeliveryMethod.Folder_Only, processManager)
+                    DeliverBill_CheckAndSendIfNeeded(p_modelState, helpDeliver, settings, Schema.BillingAccount.DeliveryMethod.Mail_Only, processManager)
+                    DeliverBill_CheckAndSendIfNeeded(p_modelState, helpDeliver, settings, Schema.BillingAccount.DeliveryMethod.Email_Only, processManager)
+                    DeliverBill_CheckAndSendIfNeeded(p_modelState, helpDeliver, settings, Schema.BillingAccount.DeliveryMethod.Folder_Only, processManager)
                     processManager.IncrementRecordNumber()
 
                 Catch ex As System.Exception
@@ -269,8 +269,8 @@ Partial Friend Class BillExecution
 
         If settings.DistributeBillsToFolder = False Then
             Dim grpAnd As New Group(SearchOperator.OperatorAnd)
-            grpAnd.AddItemToSearch(New Item(fldMail, "<>", CByte(BillingAccount.DeliveryOption.Do_Not_Send_the_Bill), DbType.Byte))
-            grpAnd.AddItemToSearch(New Item(fldEmail, "<>", CByte(BillingAccount.DeliveryOption.Do_Not_Send_the_Bill), DbType.Byte))
+            grpAnd.AddItemToSearch(New Item(fldMail, "<>", CByte(Schema.BillingAccount.DeliveryOption.Do_Not_Send_the_Bill), DbType.Byte))
+            grpAnd.AddItemToSearch(New Item(fldEmail, "<>", CByte(Schema.BillingAccount.DeliveryOption.Do_Not_Send_the_Bill), DbType.Byte))
             grpOr.AddGroupToSearch(grpAnd)
         End If
 
@@ -291,16 +291,16 @@ Partial Friend Class BillExecution
     Private Sub DeliverBill_CheckAndSendIfNeeded(ByVal p_modelState As ModelState, _
             ByVal helpDeliver As BillsByDeliveryMethod, _
             ByVal settings As BillDeliverySettings, _
-            ByVal deliveryMethod As BillingAccount.DeliveryMethod, _
+            ByVal deliveryMethod As Schema.BillingAccount.DeliveryMethod, _
             ByVal processManager As ServiceLogHelper)
 
-        Dim deliveryOption As BillingAccount.DeliveryOption
+        Dim deliveryOption As Schema.BillingAccount.DeliveryOption
 
         ' Sends only when three things hold: the system setting enables this method, the
         ' account's preference is not "do not send", and no delivery date is recorded for this
         ' method. A rerun therefore skips methods already delivered.
         deliveryOption = helpDeliver.Values.DeliveryPreference(deliveryMethod)
-        If settings(deliveryMethod) = True AndAlso deliveryOption <> BillingAccount.DeliveryOption.Do_Not_Send_the_Bill Then
+        If settings(deliveryMethod) = True AndAlso deliveryOption <> Schema.BillingAccount.DeliveryOption.Do_Not_Send_the_Bill Then
             If helpDeliver.Values.DateDelivered(deliveryMethod).HasValue = False Then
                 DeliverBill_DoSend(p_modelState, helpDeliver, deliveryMethod, deliveryOption, settings, processManager)
             End If
@@ -320,8 +320,8 @@ Partial Friend Class BillExecution
     '''	-CAIRS-4442 (01/13/2016) - Replaced the dao call to get bills by distribution with the dao.call for 
     '''		the billedHistory table.
     ''' </remarks>
-    Private Sub DeliverBill_DoSend(ByVal p_modelState As ModelState, ByVal helpDeliver As BillsByDeliveryMethod, ByVal method As BillingAccount.DeliveryMethod, _
-            ByVal deliveryOption As BillingAccount.DeliveryOption, _
+    Private Sub DeliverBill_DoSend(ByVal p_modelState As ModelState, ByVal helpDeliver As BillsByDeliveryMethod, ByVal method As Schema.BillingAccount.DeliveryMethod, _
+            ByVal deliveryOption As Schema.BillingAccount.DeliveryOption, _
             ByVal settings As BillDeliverySettings, _
             ByVal processManager As ServiceLogHelper)
         Dim billingAccountGuid As Guid
@@ -332,7 +332,7 @@ Partial Friend Class BillExecution
         Dim schBilledHistory As New BilledHistory()
         Dim objReport As BillExportManager
 
-        If (deliveryOption = BillingAccount.DeliveryOption.Do_Not_Send_the_Bill) Then
+        If (deliveryOption = Schema.BillingAccount.DeliveryOption.Do_Not_Send_the_Bill) Then
             Return
             'These bills are not distributed here; their delivery is handled by 'CESDeliveryManager' instead.
         End If
@@ -365,13 +365,13 @@ Partial Friend Class BillExecution
         objReport.LandscapeOrientation = CBool(SystemSettings.GetSystemSetting("Default PDF to Landscape"))
         objReport.LandscapeDataWidth = CInt(SystemSettings.GetSystemSetting("PDF Landscape Width"))
         objReport.PortraitDataWidth = CInt(SystemSettings.GetSystemSetting("PDF Portrait Width"))
-        If method = BillingAccount.DeliveryMethod.Email_Only Then
+        If method = Schema.BillingAccount.DeliveryMethod.Email_Only Then
             Using objBillManager As New BillManager(p_modelState, m_UserPrivs, Nothing)
                 DeliverBill_DoSend_ByEmail(objBillManager, deliveryOption, helpDeliver, objReport, helpHist, searchBilledHistory)
             End Using
-        ElseIf method = BillingAccount.DeliveryMethod.Mail_Only Then
+        ElseIf method = Schema.BillingAccount.DeliveryMethod.Mail_Only Then
             DeliverBill_DoSend_ByMail(deliveryOption, helpDeliver, objReport, helpHist, searchBilledHistory)
-        ElseIf method = BillingAccount.DeliveryMethod.Folder_Only Then
+        ElseIf method = Schema.BillingAccount.DeliveryMethod.Folder_Only Then
             DeliverBill_DoSend_ToFolder(deliveryOption, helpDeliver, objReport, helpHist, searchBilledHistory, settings)
         Else
             ' Any method other than mail, email or folder throws.
@@ -380,7 +380,7 @@ Partial Friend Class BillExecution
 
     End Sub
 
-    Private Sub DeliverBill_DoSend_ByMail(ByVal deliveryOption As BillingAccount.DeliveryOption, _
+    Private Sub DeliverBill_DoSend_ByMail(ByVal deliveryOption As Schema.BillingAccount.DeliveryOption, _
             ByVal helpDeliver As BillsByDeliveryMethod, ByVal objReport As BillExportManager, _
             ByVal helpHist As History, ByVal searchBilledHistory As Item)
         Dim accountNumber As String
@@ -403,7 +403,7 @@ Partial Friend Class BillExecution
         ' not stamped.
         If objMailingLabelReportGeneratorSettings.DeliverMailedReportPDFToPrinter = True Then
             ' Print the report
-            If deliveryOption = BillingAccount.DeliveryOption.Send_to_the_Account_Owner_ Then
+            If deliveryOption = Schema.BillingAccount.DeliveryOption.Send_to_the_Account_Owner_ Then
                 ' Printed bills are always portrait, whatever the default landscape setting.
                 ' The report object is created for each send, so this change does not leak
                 ' into other deliveries.
@@ -412,7 +412,7 @@ Partial Friend Class BillExecution
                 objReport.PortraitDataWidth = CInt(SystemSettings.GetSystemSetting("PDF Portrait Width"))
                 Dim objPrintManager As New UniquePrintManager(objReport.ExportToReportObject(True))
                 objPrintManager.Print(Nothing)
-            ElseIf deliveryOption = BillingAccount.DeliveryOption.Email_to_the_Account_Owner_ Then
+            ElseIf deliveryOption = Schema.BillingAccount.DeliveryOption.Email_to_the_Account_Owner_ Then
                 Dim objExportBase As UniqueExportBase
                 objExportBase = New UniqueExportBase("Billing Notice for " & billingPeriod, UniqueExportBase.ExportOption.Printout)
                 objExportBase.LandscapeOrientation = False
@@ -440,7 +440,7 @@ Partial Friend Class BillExecution
     End Sub
 
     Private Sub DeliverBill_DoSend_ByEmail(ByVal emailManager As BillManager, _
-            ByVal deliveryOption As BillingAccount.DeliveryOption, _
+            ByVal deliveryOption As Schema.BillingAccount.DeliveryOption, _
             ByVal helpDeliver As BillsByDeliveryMethod, ByVal objReport As BillExportManager, _
             ByVal helpHist As History, ByVal searchBilledHistory As Item)
         Dim accountGuid As Guid
@@ -454,7 +454,7 @@ Partial Friend Class BillExecution
         accountNumber = helpDeliver.Values.AccountNumber
         billingPeriod = BillingPeriodText(helpDeliver)
 
-        If deliveryOption = BillingAccount.DeliveryOption.Send_to_the_Account_Owner_ Then
+        If deliveryOption = Schema.BillingAccount.DeliveryOption.Send_to_the_Account_Owner_ Then
             Dim strEmailListTo As String
             Dim bytesPDF As Byte()
             Dim objEmail As EmailSend
@@ -466,7 +466,7 @@ Partial Friend Class BillExecution
             If strEmailListTo = String.Empty Then Throw New ApplicationException("No email addresses available for account, " & accountNumber & ".  Unable to email bill.")
 
             bytesPDF = New Byte() {}
-            If deliveryOption = BillingAccount.DeliveryOption.Send_to_the_Account_Owner_ Then
+            If deliveryOption = Schema.BillingAccount.DeliveryOption.Send_to_the_Account_Owner_ Then
                 bytesPDF = objReport.ExportToPDFBytes()
             End If
 
@@ -487,7 +487,7 @@ Partial Friend Class BillExecution
 
             ' A failed send throws, so DateEMailed stays unset for this bill.
             If objEmail.SendEmail() = False Then Throw New ApplicationException("Failed to email bill for account, " & accountNumber)
-        ElseIf deliveryOption = BillingAccount.DeliveryOption.Email_to_the_Account_Owner_ Then
+        ElseIf deliveryOption = Schema.BillingAccount.DeliveryOption.Email_to_the_Account_Owner_ Then
             ' This option sends a notification to the account owners through BillManager, with
             ' no bill attached.
             If emailManager.EmailAccountOwners(accountGuid) = False Then
@@ -521,7 +521,7 @@ Partial Friend Class BillExecution
     '''		in XLSX format. 
     ''' -CAIRS-5284 (02/17/2017) - Allow for an external file name for all exports.
     ''' </remarks>
-    Private Sub DeliverBill_DoSend_ToFolder(ByVal deliveryOption As BillingAccount.DeliveryOption, ByVal helpDeliver As BillsByDeliveryMethod, ByVal objReport As BillExportManager, ByVal helpHist As History, ByVal searchBilledHistory As Item, ByVal settings As BillDeliverySettings)
+    Private Sub DeliverBill_DoSend_ToFolder(ByVal deliveryOption As Schema.BillingAccount.DeliveryOption, ByVal helpDeliver As BillsByDeliveryMethod, ByVal objReport As BillExportManager, ByVal helpHist As History, ByVal searchBilledHistory As Item, ByVal settings As BillDeliverySettings)
         Dim billingAccountGuid As Guid
         Dim billedHistoryGuid As Guid
         Dim dataBilledHistory As DataTable
@@ -662,12 +662,12 @@ Partial Friend Class BillExecution
 
             ' The currency symbol is read from settings again for each matching configuration;
             ' the value cached in m_currencySymbol is not used here.
-            Using mySetting As New DAOCore.Setting.System.LoadValueByName
+            Using mySetting As New Helpers.DAOCore.Setting.System.LoadValueByName
                 strCurrencySymbol = mySetting.GetValue("Current_Currency_Symbol")
             End Using
 
             objCustReportGenerator = New Core.Business.Billing.Report.Builder.CustomReportGenerator(objConfig, strCurrencySymbol)
-            Using mySetting As New DAOCore.Setting.System.LoadValueByName
+            Using mySetting As New Helpers.DAOCore.Setting.System.LoadValueByName
                 ' When the landscape setting is missing, the report is built in portrait.
                 objCustReportGenerator.IsLandscape = mySetting.GetValueAsBoolean("Default PDF to Landscape", False)
             End Using

@@ -77,7 +77,7 @@ Partial Class BillExecution
                 Dim objDatasetExport As New Common.Helpers.Billing.ReportSummaryDatasetExport(New Common.Helpers.Billing.BaseReportSummary(helpReport, schemaSource, schemaSummary), _
                                                                                               GetLocalCurrencySymbol())
                 ' Smart reports show the summary ahead of the detail; other reports put it after.
-                If helpReport.ReportSelection = Common.Schema.BillingReportTemplate.ReportSelection.SmartReport Then
+                If helpReport.ReportSelection = DTO.Table.BillingReportTemplate.ReportSelection.SmartReport Then
                     lstExportableObjects.Insert(0, objDatasetExport)
                 Else
                     lstExportableObjects.Add(objDatasetExport)

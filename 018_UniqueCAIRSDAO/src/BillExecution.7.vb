@@ -60,7 +60,7 @@ Partial Friend Class BillExecution
             ByVal processManager As Helpers.DAOCore.Log.ServiceLogHelper _
     )
 
-        processManager.UpdateMessage("Deleting billing folders for rolled-back bills", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Info)
+        processManager.UpdateMessage("Deleting billing folders for rolled-back bills", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
         ' A placeholder total until the select returns; it is replaced by 0 or the row count
         ' below.
         processManager.UpdateTotalRecordsToProcess(-1)

@@ -81,9 +81,9 @@ Partial Friend Class BillExecution
         If Not ADOMod.IsDataTableWithRows(dtHistory) Then Return
 
         Dim totalSuccess, totalFailed, totalNotAllowed As Integer
-        Dim accountType As BillingAccount.Account_Type?
+        Dim accountType As Schema.BillingAccount.Account_Type?
         Dim keyAccountType As String = BillingAccount.Fields.AccountType.ToString()
-        If p_ModelState.HashTable.Contains(keyAccountType) Then accountType = CType(CByte(p_ModelState.HashTable(keyAccountType)), BillingAccount.Account_Type)
+        If p_ModelState.HashTable.Contains(keyAccountType) Then accountType = CType(CByte(p_ModelState.HashTable(keyAccountType)), Schema.BillingAccount.Account_Type)
 
         p_ModelState.HashTable("ServiceManagerProcessesName") = "Rollback Billing"
 
@@ -183,7 +183,7 @@ Partial Friend Class BillExecution
         Using New ServiceLogHelper(p_modelState, 0, True)
         End Using
 
-        Using progressOfficial As New BillProgressHelper(BillingAccount.Account_Type.Official, Me)
+        Using progressOfficial As New BillProgressHelper(Schema.BillingAccount.Account_Type.Official, Me)
             DbPause.CheckPauseOrShutdown()
             ' A pending manual cycle request turns billing on for this account type even when
             ' the system setting is off.
@@ -191,7 +191,7 @@ Partial Friend Class BillExecution
             If enableOfficial.GetValueOrDefault() Then ExecuteTotalBill_ByAccountType(p_modelState, progressOfficial, initialBillDate)
         End Using
 
-        Using progressUnofficial As New BillProgressHelper(BillingAccount.Account_Type.Unofficial, Me)
+        Using progressUnofficial As New BillProgressHelper(Schema.BillingAccount.Account_Type.Unofficial, Me)
             DbPause.CheckPauseOrShutdown()
             If progressUnofficial.LoadManualRequest() Then enableUnofficial = True
             If enableUnofficial.GetValueOrDefault() Then ExecuteTotalBill_ByAccountType(p_modelState, progressUnofficial, initialBillDate)
@@ -383,7 +383,7 @@ Partial Friend Class BillExecution
         Private m_schHistory As New BillingCycleHistory
         Private m_schDetail As New BillingCycleHistoryDetail
 
-        Public AccountType As BillingAccount.Account_Type
+        Public AccountType As Schema.BillingAccount.Account_Type
         Public myDAO As DAOBase
 
         Private m_drCycleHistory As DataRow
@@ -394,7 +394,7 @@ Partial Friend Class BillExecution
 
         Private disposedValue As Boolean = False
 
-        Public Sub New(ByVal p_accountType As BillingAccount.Account_Type, ByVal p_myDAO As DAOBase)
+        Public Sub New(ByVal p_accountType As Schema.BillingAccount.Account_Type, ByVal p_myDAO As DAOBase)
             AccountType = p_accountType
             myDAO = p_myDAO
         End Sub

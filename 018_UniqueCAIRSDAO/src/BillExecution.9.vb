@@ -162,7 +162,7 @@ Partial Friend Class BillExecution
                 ' The setting is read once per helper and cached in the nullable field. Later
                 ' calls reuse the value.
                 If Not m_logAllAccounts.HasValue Then
-                    Using loadValue As New DAOCore.Setting.System.LoadValueByName()
+                    Using loadValue As New Helpers.DAOCore.Setting.System.LoadValueByName()
                         m_logAllAccounts = loadValue.GetValueAsBoolean("Log All Unbilled Accounts In Billing Cycle", False)
                     End Using
                 End If
@@ -256,8 +256,8 @@ Partial Friend Class BillExecution
 
         Private m_daoHelper As DAOHelper
         Private m_modelState As ModelState
-        Private m_processManager As DAOCore.Log.ServiceLogHelper
-        Private m_executionCommands As DAOCore.Billing.BillExecutionCommandManager
+        Private m_processManager As Helpers.DAOCore.Log.ServiceLogHelper
+        Private m_executionCommands As Helpers.DAOCore.Billing.BillExecutionCommandManager
 
         Private m_forBalanceOnly As Boolean
 
@@ -265,13 +265,13 @@ Partial Friend Class BillExecution
 
         Public Sub New(ByVal p_modelState As ModelState,
                        ByVal p_userPrivs As Privileges,
-                       Optional p_processManager As DAOCore.Log.ServiceLogHelper = Nothing)
+                       Optional p_processManager As Helpers.DAOCore.Log.ServiceLogHelper = Nothing)
             MyBase.New(Nothing)
             Me.m_modelState = p_modelState
             Me.m_daoHelper = New DAOHelper
             Me.m_UserPrivs = p_userPrivs
             Me.m_processManager = p_processManager
-            Me.m_executionCommands = New DAOCore.Billing.BillExecutionCommandManager
+            Me.m_executionCommands = New Helpers.DAOCore.Billing.BillExecutionCommandManager
         End Sub
 
         ''' <summary>
@@ -460,7 +460,7 @@ Partial Friend Class BillExecution
 
             ' Equipment, service and call charges are built only for Active accounts.
             ' Adjustments and payments below are applied whatever the status.
-            If newBillRecord.AccountStatus = BillingAccount.Status.Active Then
+            If newBillRecord.AccountStatus = Schema.BillingAccount.Status.Active Then
                 WriteDetailLogMessage("ExecuteBill_EquipmentAndServices", "", "")
                 Me.ExecuteBill_EquipmentAndServices(newBillRecord)
                 WriteDetailLogMessage("ExecuteBill_CallRecords", "", "")

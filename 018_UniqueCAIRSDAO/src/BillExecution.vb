@@ -118,7 +118,7 @@ Partial Friend Class BillExecution
     Private Sub UpdateCaptionsForNumberCircuitSummaryDetails(ByVal p_modelState As ModelState)
         ' If AccountType is absent, accountType keeps the enum's zero default. The captions then
         ' follow the non-Government branch unless Government is the zero value.
-        Dim accountType As BillingAccount.Account_Type
+        Dim accountType As Schema.BillingAccount.Account_Type
         If p_modelState.HashTable.Contains("AccountType") Then
             ' The stored value must convert to Byte. Otherwise CType throws an
             ' InvalidCastException or OverflowException.
@@ -130,14 +130,14 @@ Partial Friend Class BillExecution
         If result.Tables.Contains("BilledHistoryCombinedCostByExtensionSummary") Then
             Dim dt As DataTable = result.Tables("BilledHistoryCombinedCostByExtensionSummary")
 
-            If accountType = BillingAccount.Account_Type.Government Then
-                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.OT_Charges.ToString, "Total One Time Charges")
-                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.MR_Charges.ToString, "Total Recurring Charges")
-                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.CL_Charges.ToString, "Total Call Charges")
+            If accountType = Schema.BillingAccount.Account_Type.Government Then
+                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_One_Time_Charges.ToString, "Total One Time Charges")
+                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Recurring_Charges.ToString, "Total Recurring Charges")
+                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Call_Charges.ToString, "Total Call Charges")
             Else
-                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.OT_Charges.ToString, "Total Reimbursable One Time Charges")
-                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.MR_Charges.ToString, "Total Reimbursable Recurring Charges")
-                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.CL_Charges.ToString, "Total Reimbursable Call Charges")
+                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_One_Time_Charges.ToString, "Total Reimbursable One Time Charges")
+                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Recurring_Charges.ToString, "Total Reimbursable Recurring Charges")
+                SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Call_Charges.ToString, "Total Reimbursable Call Charges")
             End If
             ' Mission-funded captions apply to every account type. Each caption is set only when
             ' its column is present in the table.
@@ -148,22 +148,22 @@ Partial Friend Class BillExecution
     End Sub
 
     Private Sub AddMissingDirectoryNumberToSetBilledAssignment(ByVal p_model As ModelState)
-        Dim baSchema As New BilledAssignment
+        Dim baSchema As New Schema.BilledAssignment
         Dim directoryNumberToSet As String
         Dim setGuid As Guid
 
         Using parentDAO As New DAOHelper(Nothing, Nothing, Nothing)
             Dim sqlBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(parentDAO)
-            sqlBuilder.AddRawSQLText("Select " & baSchema.Fn(BilledAssignment.Fields.GUID))
+            sqlBuilder.AddRawSQLText("Select " & baSchema.Fn(Schema.BilledAssignment.Fields.GUID))
             sqlBuilder.AddRawSQLText(" FROM " & baSchema.TableName)
             sqlBuilder.AddRawSQLText(" WHERE ")
             ' Only set-type billed assignments are repaired. The item type is sent as Int16.
-            sqlBuilder.AddSQLExpression(baSchema.Fn(BilledAssignment.Fields.Item_Type), "=", ItemType.DIRECTORY_NUMBER_Set, DbType.Int16)
+            sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", ItemType.DIRECTORY_NUMBER_Set, DbType.Int16)
             sqlBuilder.AddRawSQLText(" AND (")
-            sqlBuilder.AddSQLExpression(baSchema.Fn(BilledAssignment.Fields.Directory_Number), " IS ", DBNull.Value, DbType.String)
+            sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number), " IS ", DBNull.Value, DbType.String)
             sqlBuilder.AddRawSQLText(" OR ")
             ' Blank covers empty and space-only values, in addition to the IS NULL test above.
-            sqlBuilder.AddRawSQLText("LTRIM(" & baSchema.Fn(BilledAssignment.Fields.Directory_Number) & ") = ''")
+            sqlBuilder.AddRawSQLText("LTRIM(" & baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number) & ") = ''")
             sqlBuilder.AddRawSQLText(" )")
             Using baSetCmd As DbCommand = sqlBuilder.BuildDbCommand(True)
                 Using masterConn As DbConnection = parentDAO.DB.CreateConnection
@@ -172,7 +172,7 @@ Partial Friend Class BillExecution
                     Using setReader As DbDataReader = baSetCmd.ExecuteReader()
                         ' The reader keeps this connection busy until the loop ends, so each
                         ' update below opens its own connection instead of reusing this one.
-                        Dim setGuidOrdinal As Integer = setReader.GetOrdinal(baSchema.Fn(BilledAssignment.Fields.GUID))
+                        Dim setGuidOrdinal As Integer = setReader.GetOrdinal(baSchema.Fn(Schema.BilledAssignment.Fields.GUID))
                         While setReader.Read()
                             setGuid = setReader.GetGuid(setGuidOrdinal)
                             directoryNumberToSet = ReturnDirectoryNumberFromChild(setGuid, parentDAO)
@@ -191,18 +191,18 @@ Partial Friend Class BillExecution
 
     Private Function ReturnDirectoryNumberFromChild(ByVal setBASGuid As Guid, ByVal helperDAO As DAOHelper) As String
         Dim sqlBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(helperDAO)
-        Dim baSchema As New BilledAssignment
+        Dim baSchema As New Schema.BilledAssignment
         sqlBuilder.AddRawSQLText("SELECT * ")
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(baSchema.TableName)
         sqlBuilder.AddRawSQLText(" WHERE ")
-        sqlBuilder.AddSQLExpression(baSchema.Fn(BilledAssignment.Fields.Parent_GUID), "=", setBASGuid, DbType.Guid)
+        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Parent_GUID), "=", setBASGuid, DbType.Guid)
 
         ' Sorting by UniqueCreatedDate descending makes row 0 the most recently created child, so
         ' that child's directory number is the one copied onto the set.
         sqlBuilder.AddRawSQLText(" ORDER BY ")
 
-        sqlBuilder.AddRawSQLText(baSchema.Fn(BilledAssignment.Fields.UniqueCreatedDate))
+        sqlBuilder.AddRawSQLText(baSchema.Fn(Schema.BilledAssignment.Fields.UniqueCreatedDate))
         sqlBuilder.AddRawSQLText(" DESC ")
 
         Dim baDT As DataTable = helperDAO.FillDataTable(sqlBuilder.BuildDbCommand(True), baSchema.TableName, False, False)
@@ -210,7 +210,7 @@ Partial Friend Class BillExecution
             ' A DBNull directory number becomes an empty string here, so the caller skips the
             ' update. Only an exactly empty string is skipped; a space-only number is returned and
             ' written.
-            Return baDT.Rows(0)(baSchema.Fn(BilledAssignment.Fields.Directory_Number)).ToString()
+            Return baDT.Rows(0)(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number)).ToString()
         Else
             Return String.Empty
         End If
@@ -218,13 +218,13 @@ Partial Friend Class BillExecution
 
     Private Sub UpdateDirectoryNumberSetBilledAssignment(ByVal setBASGuid As Guid, ByVal directoryNumber As String, ByVal helperDAO As DAOHelper)
         Dim sqlBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(helperDAO)
-        Dim baSchema As New BilledAssignment
+        Dim baSchema As New Schema.BilledAssignment
         sqlBuilder.AddRawSQLText("UPDATE ")
         sqlBuilder.AddRawSQLText(baSchema.TableName)
         sqlBuilder.AddRawSQLText(" SET ")
-        sqlBuilder.AddSQLExpression(baSchema.Fn(BilledAssignment.Fields.Directory_Number), "=", directoryNumber, DbType.String)
+        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number), "=", directoryNumber, DbType.String)
         sqlBuilder.AddRawSQLText(" WHERE ")
-        sqlBuilder.AddSQLExpression(baSchema.Fn(BilledAssignment.Fields.GUID), "=", setBASGuid, DbType.Guid)
+        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.GUID), "=", setBASGuid, DbType.Guid)
 
         Dim cmd As DbCommand = sqlBuilder.BuildDbCommand(True)
         ' A fresh connection is opened for every set because the caller's reader still holds its
@@ -278,17 +278,17 @@ Partial Friend Class BillExecution
         Dim sqlBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(helperDAO)
         Dim basAssocSchema As New BilledAssignmentSetMainAssoc
         Dim pnSchema As New View.PrimaryNumberOnSet
-        Dim setSchema As New SetMain
+        Dim setSchema As New Schema.SetMain
 
         sqlBuilder.AddRawSQLText("SELECT ")
-        sqlBuilder.AddRawSQLText(setSchema.Fn(SetMain.Fields.GUID, True))
+        sqlBuilder.AddRawSQLText(setSchema.Fn(Schema.SetMain.Fields.GUID, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Primary_Number, True))
+        sqlBuilder.AddRawSQLText(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(setSchema.Fn(SetMain.Fields.Set_Type, True))
+        sqlBuilder.AddRawSQLText(setSchema.Fn(Schema.SetMain.Fields.Set_Type, True))
         sqlBuilder.AddRawSQLText(" FROM ")
-        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(setSchema.TableName, setSchema.Fn(SetMain.Fields.GUID), basAssocSchema.TableName, basAssocSchema.RecordGuidFieldName, True, Nothing))
-        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(setSchema.TableName, setSchema.Fn(SetMain.Fields.GUID), pnSchema.ViewName, pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Set_GUID), False, Nothing, False))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), basAssocSchema.TableName, basAssocSchema.RecordGuidFieldName, True, Nothing))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), pnSchema.ViewName, pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Set_GUID), False, Nothing, False))
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(basAssocSchema.BilledAssignmentGUIDFieldName, " IS ", DBNull.Value, DbType.Guid)
 
@@ -297,7 +297,7 @@ Partial Friend Class BillExecution
             ' Columns are looked up by the Fn(..., False) form, while the SELECT uses the Fn(...,
             ' True) form. Both must name the same columns, or the Columns lookup returns Nothing
             ' and .Ordinal throws.
-            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, basAssocSchema, genDT.Columns(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Primary_Number)).Ordinal, genDT.Columns(setSchema.Fn(SetMain.Fields.GUID, False)).Ordinal, genDT.Columns(setSchema.Fn(SetMain.Fields.Set_Type, False)).Ordinal, -1)
+            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, basAssocSchema, genDT.Columns(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number)).Ordinal, genDT.Columns(setSchema.Fn(Schema.SetMain.Fields.GUID, False)).Ordinal, genDT.Columns(setSchema.Fn(Schema.SetMain.Fields.Set_Type, False)).Ordinal, -1)
         End Using
 
     End Sub
@@ -308,19 +308,19 @@ Partial Friend Class BillExecution
     Private Sub AddMissingBilledHistoryRecords_AddAccounts(ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
         Dim sqlBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(helperDAO)
         Dim baAccountAssocSchema As New BilledAssignmentBACAssoc
-        Dim accountSchema As New BillingAccount
+        Dim accountSchema As New Schema.BillingAccount
         sqlBuilder.AddRawSQLText("SELECT ")
-        sqlBuilder.AddRawSQLText(accountSchema.Fn(BillingAccount.Fields.GUID, True))
+        sqlBuilder.AddRawSQLText(accountSchema.Fn(Schema.BillingAccount.Fields.GUID, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(accountSchema.Fn(BillingAccount.Fields.Billing_Account_Number, True))
+        sqlBuilder.AddRawSQLText(accountSchema.Fn(Schema.BillingAccount.Fields.Account_Number, True))
         sqlBuilder.AddRawSQLText(" FROM ")
-        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(accountSchema.TableName, accountSchema.Fn(BillingAccount.Fields.GUID), baAccountAssocSchema.TableName, baAccountAssocSchema.RecordGuidFieldName, True, Nothing))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(accountSchema.TableName, accountSchema.Fn(Schema.BillingAccount.Fields.GUID), baAccountAssocSchema.TableName, baAccountAssocSchema.RecordGuidFieldName, True, Nothing))
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(baAccountAssocSchema.BilledAssignmentGUIDFieldName, " IS ", DBNull.Value, DbType.Guid)
 
         Using genCmd As DbCommand = sqlBuilder.BuildDbCommand(True)
             Dim genDT As DataTable = helperDAO.FillDataTable(genCmd, baAccountAssocSchema.TableName, False, False)
-            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, baAccountAssocSchema, genDT.Columns(accountSchema.Fn(BillingAccount.Fields.Billing_Account_Number, False)).Ordinal, genDT.Columns(accountSchema.Fn(BillingAccount.Fields.GUID, False)).Ordinal, -1, -1)
+            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, baAccountAssocSchema, genDT.Columns(accountSchema.Fn(Schema.BillingAccount.Fields.Account_Number, False)).Ordinal, genDT.Columns(accountSchema.Fn(Schema.BillingAccount.Fields.GUID, False)).Ordinal, -1, -1)
         End Using
     End Sub
     ''' <summary>

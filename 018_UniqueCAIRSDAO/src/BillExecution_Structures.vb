@@ -74,7 +74,7 @@ Partial Class BillExecution
                 AddBlankRowToGrid(myGrid)
                 'blank
 
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.Personal Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.Personal Then
                     AddRowToGrid(myGrid, New GridDocCell(" AMOUNT DUE", BoldStyle, Nothing), New GridDocCell(Format(nonReimburseTotalCharge, GetLocalCurrencyFormat), BoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
                 Else
                     'nonReimburseTotalCharge * -1 is causing Visual Studio parsing errors
@@ -126,7 +126,7 @@ Partial Class BillExecution
                 Dim balance = ReturnTotalBalance()
 
                 'blank
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.Personal Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.Personal Then
                     AddRowToGrid(myGrid,
                                  New GridDocCell("BALANCE", BoldStyle, Nothing),
                                  New GridDocCell(Format(balance, GetLocalCurrencyFormat), BoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
@@ -275,7 +275,7 @@ Partial Class BillExecution
 
             ' Only these labels change for personal accounts. The payment, balance-after-payments,
             ' current-charge-total and adjustment labels stay the same for every type.
-            If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.Personal Then
+            If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.Personal Then
                 reimbursableTitle = "Charge Summary"
                 previousBalanceLabel = "Previous Balance"
                 reimbusableOneTimeChargeLabel = "One-Time Charges"
@@ -350,7 +350,7 @@ Partial Class BillExecution
 
             Else
                 'NOT REVISE
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.Personal Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.Personal Then
                     'AccountType
                     If m_billWithBalance.PreviousBalance.HasValue Then
                         AddRowToGrid(myGrid,
@@ -422,7 +422,7 @@ Partial Class BillExecution
                     totalReimbusableAfterAdjustment += m_billWithBalance.TotalAdjustmentCharge.Value
                 End If
 
-                If m_helpBillRecord.Values.AccountType = BillingAccount.Account_Type.Personal Then
+                If m_helpBillRecord.Values.AccountType = Common.Schema.BillingAccount.Account_Type.Personal Then
                     ' Personal total is previous balance, less payments, plus charges and
                     ' adjustments. Example: 200.00 - 50.00 + 75.00 + 5.00 = 230.00.
                     AddRowToGrid(myGrid, New GridDocCell(totalReimbursableChargeAmountDueLabel, BoldStyle, Nothing), New GridDocCell(Format(amountDue + totalReimbusableAfterAdjustment, GetLocalCurrencyFormat), BoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))

@@ -21,7 +21,7 @@ Partial Friend Class BillExecution
         ''' and a grand-total row. With no rows, the sheet holds only the header row and is still
         ''' saved.
         ''' </summary>
-        Friend Sub ExportNumberCircuitSummaryToXLSX(xlsxWorkbook As Utilities.XLSX.Workbook, accountType As BillingAccount.Account_Type)
+        Friend Sub ExportNumberCircuitSummaryToXLSX(xlsxWorkbook As Utilities.XLSX.Workbook, accountType As Schema.BillingAccount.Account_Type)
             Dim fn As New View.BilledHistoryCombinedCostByExtensionSummary
 
             Dim daoManager As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
@@ -187,7 +187,7 @@ Partial Friend Class BillExecution
         ''' reading results. Both branches must list the same fields in the same order with the same
         ''' names apart from the brackets, or ordinals and headers won't match the query.
         ''' </summary>
-        Private Function ExportNumberCircuitSummaryToXLSX_GetFieldList(forSQL As Boolean, accountType As BillingAccount.Account_Type) As List(Of DAODataCommand.ISelectField)
+        Private Function ExportNumberCircuitSummaryToXLSX_GetFieldList(forSQL As Boolean, accountType As Schema.BillingAccount.Account_Type) As List(Of DAODataCommand.ISelectField)
             Dim fn As New View.BilledHistoryCombinedCostByExtensionSummary
 
             Dim lstSelect As New List(Of DAODataCommand.ISelectField)
@@ -199,7 +199,7 @@ Partial Friend Class BillExecution
 
                 ' NATO accounts and all others read the same NR_* fields. Only the alias differs,
                 ' and the Select Case in ExportNumberCircuitSummaryToXLSX accepts both spellings.
-                If accountType = BillingAccount.Account_Type.NATO Then
+                If accountType = Schema.BillingAccount.Account_Type.NATO Then
 
                     lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_OT_Cost), "[Total Non-Reimbursable One Time Charges]"))
                     lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Recur_Cost), "[Total Non-Reimbursable Recurring Charges]"))
@@ -218,7 +218,7 @@ Partial Friend Class BillExecution
 
             Else
 
-                If accountType = BillingAccount.Account_Type.NATO Then
+                If accountType = Schema.BillingAccount.Account_Type.NATO Then
 
                     lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_OT_Cost), "Total Non-Reimbursable One Time Charges"))
                     lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Recur_Cost), "Total Non-Reimbursable Recurring Charges"))
@@ -263,7 +263,7 @@ Partial Friend Class BillExecution
         ''' Adds a "One-Time Charges" sheet with a subtotal row and a grand-total row. With no rows,
         ''' only the header row is written before saving.
         ''' </summary>
-        Friend Sub ExportOneTimeChargesToXLSX(xlsxWorkbook As Unique.Utilities.XLSX.Workbook, accountType As BillingAccount.Account_Type)
+        Friend Sub ExportOneTimeChargesToXLSX(xlsxWorkbook As Unique.Utilities.XLSX.Workbook, accountType As Schema.BillingAccount.Account_Type)
             Dim fn As New View.EquipmentServiceAssignedList
 
             Dim daoManager As IDAOManager = DAOFactory.CreateGeneralDAOManager()

@@ -54,41 +54,41 @@ Partial Friend Class BillExecution
                     Dim dispTime As Date = dr.GetDateTime(pair.Value)
                     ' Only the date part is written, as text in the current culture's short
                     ' format, so the spreadsheet does not treat it as a date value.
-                    row.AddValue(dispTime.ToShortDateString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
+                    row.AddValue(dispTime.ToShortDateString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                   Case cll.Fn(cll.Fields.ResponseTime, False)
                     Dim respTime As Date = dr.GetDateTime(pair.Value)
                     ' Only the time of day is kept. The date of the response is dropped.
-                    row.AddValue(respTime.ToShortTimeString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
+                    row.AddValue(respTime.ToShortTimeString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                   Case "Non-Reimbursable Charge"
                     Dim value As Decimal = dr.GetDecimal(pair.Value)
                     nonReimburseTotal.Add(value)
-                    row.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                    row.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                   ' Standard accounts produce "Charge" and other account types produce
                   ' "Reimbursable Charge". Only one of them is selected, and both feed the same
                   ' list as the non-reimbursable amounts.
                   Case "Reimbursable Charge", "Charge"
                     Dim value As Decimal = dr.GetDecimal(pair.Value)
                     nonReimburseTotal.Add(value)
-                    row.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                    row.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                   Case "Mission Funded Charge"
                     Dim value As Decimal = dr.GetDecimal(pair.Value)
                     missionFundedTotal.Add(value)
-                    row.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
-                  Case cll.Fn(cll.Fields.CallDeviceTime, False)
+                    row.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
+                  Case cll.Fn(cll.Fields.Call_Time, False)
                     ' CLng throws on a NULL column, so every exported call needs a device time
                     ' in seconds.
                     Dim dt As New Utilities.DateDiffInSecondsToString(CLng(dr.GetValue(pair.Value)))
                     Dim ts As New TimeSpan(dt.NumberOfDays, dt.NumberOfHours, dt.NumberOfMinutes, dt.NumberOfSeconds)
-                    row.AddValue(Utilities.DateTimeManip.TimeSpanToString(ts, True, False, True), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
+                    row.AddValue(Utilities.DateTimeManip.TimeSpanToString(ts, True, False, True), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                   Case Else
-                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
+                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                 End Select
               Next pair
             End While
             ' The returned row is kept so the mission-funded sum lands in the next cell of the
             ' same total row.
             row = AddTotalRowFromListToXLSX(worksheet, nonReimburseTotal, TotalType.Cost, 8, 1) 'start with the totals since this is the last row on the sheet  (could also start sheet with totals and move on)
-            row.AddValue(missionFundedTotal.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+            row.AddValue(missionFundedTotal.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
             'to have one total at the bottom, just add the two lists together here without removing the sum at the end 
             nonReimburseTotal.AddRange(missionFundedTotal)
             AddTotalRowFromListToXLSX(worksheet, nonReimburseTotal, TotalType.TotalCost, 8, 0)
@@ -106,12 +106,12 @@ Partial Friend Class BillExecution
     Private Function ExportCallsToXLSX_GetFieldList(forSQL As Boolean, accountType As Common.Schema.BillingAccount.Account_Type) As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
       Dim cll As New Common.Schema.View.CallRecordList
       Dim lstSelect As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
-      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.CallDateTime, False), Utilities.SQLAggregateFunction.None))
+      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.Call_Date, False), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.DispatchTime, False), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.ResponseTime, False), Utilities.SQLAggregateFunction.None))
       ' Seconds are selected under the CallDeviceTime name, so the CallDeviceTime case receives
       ' a count of seconds, not a formatted time.
-      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.CallDeviceTimeInSeconds, False), cll.Fn(cll.Fields.CallDeviceTime, False), Utilities.SQLAggregateFunction.None))
+      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.CallDeviceTimeInSeconds, False), cll.Fn(cll.Fields.Call_Time, False), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.CallDeviceId, False), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.TripFrom, False), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(cll.Fn(cll.Fields.TripTo, False), Utilities.SQLAggregateFunction.None))
@@ -127,7 +127,7 @@ Partial Friend Class BillExecution
         Else
           lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.CallTotalFee, False), "[Reimbursable Charge]", Utilities.SQLAggregateFunction.None)) 'using a bracket to here to get 'key word' (raw sql) functionality
         End If
-        lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.CallMissionFundedTotal, False), "[Mission Funded Charge]", Utilities.SQLAggregateFunction.None))
+        lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.Mission_Funded_Cost, False), "[Mission Funded Charge]", Utilities.SQLAggregateFunction.None))
       Else
         ' These alias strings must match the Case labels in ExportCallsToXLSX character for
         ' character, including spaces and case.
@@ -136,7 +136,7 @@ Partial Friend Class BillExecution
         Else
           lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.CallTotalFee, False), "Reimbursable Charge", Utilities.SQLAggregateFunction.None))
         End If
-        lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.CallMissionFundedTotal, False), "Mission Funded Charge", Utilities.SQLAggregateFunction.None))
+        lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(cll.Fn(cll.Fields.Mission_Funded_Cost, False), "Mission Funded Charge", Utilities.SQLAggregateFunction.None))
       End If
 
       Return lstSelect
@@ -212,15 +212,15 @@ Partial Friend Class BillExecution
               For Each pair As KeyValuePair(Of String, Integer) In positions
                 Select Case pair.Key
                   ' TotalPayments is the only column added to the sum.
-                  Case fnd.Fn(fnd.Fields.TotalPayments)
+                  Case fnd.Fn(fnd.Fields.Net_Payment)
                     Dim value As Decimal = dr.GetDecimal(pair.Value)
                     paymentTotals.Add(value)
-                    row.AddValue(value, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                    row.AddValue(value, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                   ' These amounts get money formatting but are left out of the total.
-                  Case fnd.Fn(fnd.Fields.PaymentAmount), fnd.Fn(fnd.Fields.PaymentRate), fnd.Fn(fnd.Fields.FundableAmount)
-                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money) 'if only we could read the lables in this report
+                  Case fnd.Fn(fnd.Fields.PaymentAmount), fnd.Fn(fnd.Fields.PaymentRate), fnd.Fn(fnd.Fields.Amount_Due)
+                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency) 'if only we could read the lables in this report
                   Case Else
-                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
+                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                 End Select
               Next pair
             End While
@@ -249,8 +249,8 @@ Partial Friend Class BillExecution
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentNumber), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentAmount), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentRate), Utilities.SQLAggregateFunction.None))
-      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.FundableAmount), Utilities.SQLAggregateFunction.None))
-      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.TotalPayments), Utilities.SQLAggregateFunction.None))
+      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.Amount_Due), Utilities.SQLAggregateFunction.None))
+      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.Net_Payment), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentDate), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentText), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.IsTotalPayment), Utilities.SQLAggregateFunction.None))
@@ -302,16 +302,16 @@ Partial Friend Class BillExecution
               row = worksheet.CreateDataRow
               For Each pair As KeyValuePair(Of String, Integer) In positions
                 Select Case pair.Key
-                  Case aa.Fn(aa.Fields.AdjustmentDate, False)
+                  Case aa.Fn(aa.Fields.Adjustment_Date, False)
                     ' GetDateTime throws on NULL, so every adjustment must have a date.
                     Dim value As Date = dr.GetDateTime(pair.Value)
-                    row.AddValue(value.ToShortDateString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
-                  Case aa.Fn(aa.Fields.AdjustmentAmount, False)
+                    row.AddValue(value.ToShortDateString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
+                  Case aa.Fn(aa.Fields.Adjustment_Amount, False)
                     Dim value As Decimal = dr.GetDecimal(pair.Value)
                     adjTotals.Add(value)
-                    row.AddValue(value, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Money)
+                    row.AddValue(value, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                   Case Else
-                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.General)
+                    row.AddValue(dr.GetValue(pair.Value), Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Data)
                 End Select
               Next pair
             End While

@@ -88,9 +88,9 @@ Friend Partial Class BillExecution
 
             'Get the overlay
             Dim searchGrp As New Search.Group(Search.SearchOperator.AND)
-            Dim sItem As Search.Item = GetOverlayElementSearchItem(BillOverlay.ElementType.Address, schOverlay)
+            Dim sItem As Search.Item = GetOverlayElementSearchItem(Schema.BillOverlay.ElementType.Address, schOverlay)
             searchGrp.AddItemToSearch(sItem)
-            sItem = GetOverlayPageSearchItem(BillOverlay.PageRange.First, schOverlay)
+            sItem = GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.First, schOverlay)
             searchGrp.AddItemToSearch(sItem)
 
             Dim dtOverlay As DataTable = m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, searchGrp, True, Nothing, 1, "*", Nothing, False, False)
@@ -105,8 +105,8 @@ Friend Partial Class BillExecution
                 overLayRec = New OverlayRecord(drOverlay, schOverlay)
 
                 overLayRec.GUID = System.Guid.Empty
-                overLayRec.ElementType = BillOverlay.ElementType.Address
-                overLayRec.PageRange = BillOverlay.PageRange.First
+                overLayRec.ElementType = Schema.BillOverlay.ElementType.Address
+                overLayRec.PageRange = Schema.BillOverlay.PageRange.First
                 overLayRec.LeftPosition = 35
                 overLayRec.TopPosition = 130
                 ' The default row is added only to the in-memory table; nothing in this method
@@ -122,7 +122,7 @@ Friend Partial Class BillExecution
         ''' </summary>
         Private Function GetHeaderOverlays() As DataTable
             Dim schOverlay As New BillOverlay
-            Dim searchItem As Search.Item = GetOverlayPageSearchItem(BillOverlay.PageRange.AllPages, schOverlay)
+            Dim searchItem As Search.Item = GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.AllPages, schOverlay)
             Return m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, searchItem, True, Nothing, 0, "*", Nothing, False)
         End Function
 
@@ -139,11 +139,11 @@ Friend Partial Class BillExecution
             Dim schOverlay As New BillOverlay
 
             Dim searchGrp As New Search.Group(Search.SearchOperator.OR)
-            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(BillOverlay.PageRange.EndPage, schOverlay))
-            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(BillOverlay.PageRange.ThirdPage, schOverlay))
-            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(BillOverlay.PageRange.SecondPage, schOverlay))
-            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(BillOverlay.PageRange.CurrentCharges, schOverlay))
-            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(BillOverlay.PageRange.DetailCharges, schOverlay))
+            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.EndPage, schOverlay))
+            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.ThirdPage, schOverlay))
+            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.SecondPage, schOverlay))
+            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.CurrentCharges, schOverlay))
+            searchGrp.AddItemToSearch(GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.DetailCharges, schOverlay))
 
             Return m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, searchGrp, True, Nothing, 0, "*", Nothing, False, False)
         End Function
@@ -152,11 +152,11 @@ Friend Partial Class BillExecution
             Dim schOverlay As New BillOverlay
 
             'Get the overlay
-            Dim sItem As Search.Item = GetOverlayPageSearchItem(BillOverlay.PageRange.First, schOverlay)
+            Dim sItem As Search.Item = GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.First, schOverlay)
             Return m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, sItem, True, Nothing, 0, "*", Nothing, False)
         End Function
 
-        Private Function GetOverlayPageSearchItem(ByVal overlayPageRange As BillOverlay.PageRange, ByVal schOverlay As BillOverlay) As Search.Item
+        Private Function GetOverlayPageSearchItem(ByVal overlayPageRange As Schema.BillOverlay.PageRange, ByVal schOverlay As BillOverlay) As Search.Item
             ' The page range is compared as a byte, while the element type below is compared
             ' as Int16.
             Dim sItem As New Search.Item(schOverlay.Fn(BillOverlay.Fields.PageRange, False), "=", overlayPageRange, DbType.Byte, "", Search.SimpleSqlFunctionType.None)
@@ -164,7 +164,7 @@ Friend Partial Class BillExecution
             Return sItem
         End Function
 
-        Private Function GetOverlayElementSearchItem(ByVal elementType As BillOverlay.ElementType, ByVal schOverlay As BillOverlay) As Search.Item
+        Private Function GetOverlayElementSearchItem(ByVal elementType As Schema.BillOverlay.ElementType, ByVal schOverlay As BillOverlay) As Search.Item
             Dim sItem As New Search.Item(schOverlay.Fn(BillOverlay.Fields.Element, False), "=", elementType, DbType.Int16, "", Search.SimpleSqlFunctionType.None)
 
             Return sItem
@@ -174,7 +174,7 @@ Friend Partial Class BillExecution
         ''' Prints the building number, the building and then city/state/zip, one line each.
         ''' Empty parts are dropped by AddTextLine, and the country is not printed.
         ''' </summary>
-        Private Sub AddAddressToText(ByVal myText As Infragistics.Documents.Report.Text.IText, ByVal drAddress As DataRow, ByVal schAddress As Address)
+        Private Sub AddAddressToText(ByVal myText As Infragistics.Documents.Report.Text.IText, ByVal drAddress As DataRow, ByVal schAddress As Schema.Address)
             AddTextLine(myText, drAddress(schAddress.Fn(Address.Fields.BuildingNumber, False)).ToString)
             AddTextLine(myText, drAddress(schAddress.Fn(Address.Fields.Building, False)).ToString)
 
@@ -231,7 +231,7 @@ Friend Partial Class BillExecution
         ''' address is read. Returns Nothing when the account has no address and
         ''' addressMustExist is False.
         ''' </summary>
-        Private Function LoadAccountAddress(ByVal addressMustExist As Boolean, ByVal schAddress As Address) As DataRow
+        Private Function LoadAccountAddress(ByVal addressMustExist As Boolean, ByVal schAddress As Schema.Address) As DataRow
             Dim dtAddress As DataTable
             If m_isOverlayPreview Then
                 ' The Address.LIST call with an empty GUID supplies the table's columns. The

@@ -173,7 +173,7 @@ Partial Class BillExecution
         Friend Function GetReportData_SummaryByExtension(showSeparateCallTypes As Boolean) As Common.ExportBase.DatasetExportObject
             Dim report As Common.ExportBase.DatasetExportObject
 
-            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Extension", BillingReportTemplate.ReportSelection.ByExtension)
+            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Extension", DTO.Table.BillingReportTemplate.ReportSelection.ByExtension)
 
             Return report
         End Function
@@ -184,7 +184,7 @@ Partial Class BillExecution
         Friend Function GetReportData_SummaryByOrganization(showSeparateCallTypes As Boolean) As Common.ExportBase.DatasetExportObject
             Dim report As Common.ExportBase.DatasetExportObject
 
-            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Organization", BillingReportTemplate.ReportSelection.ByOrganization)
+            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Organization", DTO.Table.BillingReportTemplate.ReportSelection.ByOrganization)
 
             Return report
         End Function
@@ -195,7 +195,7 @@ Partial Class BillExecution
         Friend Function GetReportData_SummaryByOrgAndExtension(showSeparateCallTypes As Boolean) As Common.ExportBase.DatasetExportObject
             Dim report As Common.ExportBase.DatasetExportObject
 
-            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Org and Extension", BillingReportTemplate.ReportSelection.ByOrganizationAndExtension)
+            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Org and Extension", DTO.Table.BillingReportTemplate.ReportSelection.ByOrganizationAndExtension)
 
             Return report
         End Function
@@ -204,7 +204,7 @@ Partial Class BillExecution
         ''' Shared body of the three summary reports. Only the caption and the report selection
         ''' differ between them.
         ''' </summary>
-        Private Function GetReportData_SummaryByReportType(showSeparateCallTypes As Boolean, reportCaption As String, reportSelection As BillingReportTemplate.ReportSelection) As Common.ExportBase.DatasetExportObject
+        Private Function GetReportData_SummaryByReportType(showSeparateCallTypes As Boolean, reportCaption As String, reportSelection As DTO.Table.BillingReportTemplate.ReportSelection) As Common.ExportBase.DatasetExportObject
             ' The template row carries only report parameters, not report data.
             Dim myTemplate As New Common.Helpers.Billing.ReportTemplate ' only to request the tables/relations/fields to be included in the report. 
             Dim data As New DataSet
@@ -259,9 +259,9 @@ Partial Class BillExecution
         ''' history record. Cells are styled in dollar format or plain bold according to the
         ''' field.
         ''' </summary>
-        Friend Sub ExportBillSummaryToXLSX(xlsxWorkbook As Workbook, accountType As BillingAccount.Account_Type)
+        Friend Sub ExportBillSummaryToXLSX(xlsxWorkbook As Workbook, accountType As Schema.BillingAccount.Account_Type)
             Dim managerCore As Root.DAOCore.IDAOManager
-            Dim myListFieldSelect As List(Of DAOCore.DAODataCommand.ISelectField)
+            Dim myListFieldSelect As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
             Dim ordinals As Dictionary(Of String, Integer)
             Dim mySheet As Workbook.Worksheet
             Dim myRow As Workbook.Worksheet.Row
@@ -305,10 +305,10 @@ Partial Class BillExecution
                                 myRow = mySheet.CreateDataRow
 
                                 ' custom text replace
-                                If item.Key = mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill) AndAlso accountType = BillingAccount.Account_Type.Mission Then
+                                If item.Key = mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill) AndAlso accountType = Schema.BillingAccount.Account_Type.Mission Then
                                     myRow.AddValue("Funding", RowValue.CellStyles.BoldHeader)
 
-                                ElseIf item.Key = mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward) AndAlso accountType = BillingAccount.Account_Type.Mission Then
+                                ElseIf item.Key = mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward) AndAlso accountType = Schema.BillingAccount.Account_Type.Mission Then
                                     myRow.AddValue("Reimbursable Previous Balance", RowValue.CellStyles.BoldHeader)
                                 Else
                                     myRow.AddValue(ReplaceUnderScoresInHeaders(item.Key), RowValue.CellStyles.BoldHeader)
@@ -340,74 +340,74 @@ Partial Class BillExecution
         ''' it is False, the plain names are returned so they can match the reader's column
         ''' names.
         ''' </summary>
-        Private Function ExportBillSummaryToXLSX_GetFieldList(forSQL As Boolean, accountType As BillingAccount.Account_Type) As List(Of DAOCore.DAODataCommand.ISelectField)
+        Private Function ExportBillSummaryToXLSX_GetFieldList(forSQL As Boolean, accountType As Schema.BillingAccount.Account_Type) As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
             Dim mySchemaBillingAcount As New BillingAccount
             Dim mySchemaBilledHistory As New Schema.BilledHistory
             Dim myFieldHelper As New Schema.View.BillingFieldHelper
-            Dim result As New List(Of DAOCore.DAODataCommand.ISelectField)
+            Dim result As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
 
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBillingAcount.Fn(BillingAccount.Fields.Account_Number, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.BillingDate, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.DateDue, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBillingAcount.Fn(BillingAccount.Fields.Account_Number, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.BillingDate, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.DateDue, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill, True)))
 
             ' Enterprise accounts label the three charge columns without the "Reimbursable"
             ' prefix. Every other account type gets the prefix. The labels must stay identical
             ' between the bracketed and plain branches.
             If forSQL Then
-                If accountType = BillingAccount.Account_Type.Enterprise Then
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[One-Time Charge]"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Recurring Charge]"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "[Call Charge]"))
+                If accountType = Schema.BillingAccount.Account_Type.Enterprise Then
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[One-Time Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Recurring Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "[Call Charge]"))
                 Else
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[Reimbursable One-Time Charge]"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Reimbursable Recurring Charge]"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "[Reimbursable Call Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[Reimbursable One-Time Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Reimbursable Recurring Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "[Reimbursable Call Charge]"))
                 End If
             Else
-                If accountType = BillingAccount.Account_Type.Enterprise Then
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "One-Time Charge"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Recurring Charge"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "Call Charge"))
+                If accountType = Schema.BillingAccount.Account_Type.Enterprise Then
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "One-Time Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Recurring Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "Call Charge"))
                 Else
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "Reimbursable One-Time Charge"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Reimbursable Recurring Charge"))
-                    result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "Reimbursable Call Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "Reimbursable One-Time Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Reimbursable Recurring Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "Reimbursable Call Charge"))
                 End If
             End If
 
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxVendorCredits, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxVendorCredits, True)))
 
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.VendorChargesDue, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxCallCredits, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.VendorCreditsDue, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.TotalBalanceForward, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.VendorChargesDue, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxCallCredits, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.VendorCreditsDue, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.TotalBalanceForward, True)))
 
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_VendorCharges, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_AfterTaxVendorCredits, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_VendorCreditsDue, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_AfterTaxCallCredits, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_VendorCharges, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_AfterTaxVendorCredits, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_VendorCreditsDue, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_AfterTaxCallCredits, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward, True)))
 
             ' These three aliases appear in the Select Case of ExportBillSummaryToXLSX.
             ' Renaming one here without renaming it there loses the currency style.
             If forSQL Then
-                result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_OneTimeCharge, True), "[Mission Funded One-Time Charge]"))
-                result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_RecurringCharge, True), "[Mission Funded Recurring Charge]"))
-                result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_CallCharge, True), "[Mission Funded Call Charge]"))
+                result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_OneTimeCharge, True), "[Mission Funded One-Time Charge]"))
+                result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_RecurringCharge, True), "[Mission Funded Recurring Charge]"))
+                result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_CallCharge, True), "[Mission Funded Call Charge]"))
             Else
-                result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_OneTimeCharge, True), "Mission Funded One-Time Charge"))
-                result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_RecurringCharge, True), "Mission Funded Recurring Charge"))
-                result.Add(DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_CallCharge, True), "Mission Funded Call Charge"))
+                result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_OneTimeCharge, True), "Mission Funded One-Time Charge"))
+                result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_RecurringCharge, True), "Mission Funded Recurring Charge"))
+                result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Carrier_CallCharge, True), "Mission Funded Call Charge"))
             End If
 
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Excise, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Fee, True)))
-            result.Add(DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Tax, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Excise, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Fee, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Tax, True)))
 
             ' This is a computed column, not a stored field. Its alias is the enum name, which
             ' is the same string the currency Select Case checks.
-            result.Add(DAOCore.DAODataCommand.SelectField.Create(myFieldHelper.TotalStatementBalanceFieldDefinition(), PortalRunningBalance.Fields.TotalStatementBalance.ToString))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(myFieldHelper.TotalStatementBalanceFieldDefinition(), PortalRunningBalance.Fields.TotalStatementBalance.ToString))
             Return result
         End Function
 
@@ -416,9 +416,9 @@ Partial Class BillExecution
         ''' inner join means a billed history without a matching billing account returns no
         ''' rows.
         ''' </summary>
-        Private Function ExportBillSummaryToXLSX_GetDBCommand(daoManager As Root.DAOCore.IDAOManager, lstSelect As List(Of DAOCore.DAODataCommand.ISelectField)) As DbCommand
+        Private Function ExportBillSummaryToXLSX_GetDBCommand(daoManager As CoreBase.Root.DAOCore.IDAOManager, lstSelect As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)) As DbCommand
             Dim result As DbCommand
-            Dim myBuilder As DAOCore.ICommandBuilder
+            Dim myBuilder As CoreBase.Root.DAOCore.ICommandBuilder
             Dim mySchemaBillingAcount As New BillingAccount
             Dim mySchemaBilledHistory As New Schema.BilledHistory
 

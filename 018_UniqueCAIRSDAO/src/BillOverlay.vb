@@ -18,7 +18,7 @@ Public Class BillOverlay
 	Private Shared Function GetSettings() As DAOBaseHelper
 		Dim rVal As New DAOBaseHelper(New Common.Actions.BillOverlay, "Billing Overlay")
 		rVal.SourceSchema = New Common.Schema.BillOverlay
-		rVal.PrimarySortField = Common.Schema.BillOverlay.Fields.ParentGUID.ToString
+		rVal.PrimarySortField = Common.Schema.BillOverlay.Fields.Overlay_Name.ToString
 		rVal.Displays.InsertUpdate = GetType(BillOverlay).Name & ".InsertUpdate"
 		rVal.Displays.List = GetType(BillOverlay).Name & ".List"
 

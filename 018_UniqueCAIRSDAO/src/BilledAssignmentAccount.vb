@@ -123,11 +123,11 @@ Public Class BilledAssignmentAccount
 
             p_modelState.HashTable(sch.Fn(BilledAssignmentAccounts.Fields.BillingAccountGuid, True)) = acctGuid
 
-            Using accountLoader = New DAOCore.Billing.AccountTypeLoader
+            Using accountLoader = New Helpers.DAOCore.Billing.AccountTypeLoader
                 acctType = accountLoader.LoadAccountType(acctGuid)
             End Using
         Else
-            Using accountLoader = New DAOCore.Billing.AccountTypeLoader
+            Using accountLoader = New Helpers.DAOCore.Billing.AccountTypeLoader
                 acctType = accountLoader.LoadAccountType(acctGuid)
             End Using
 
@@ -142,7 +142,7 @@ Public Class BilledAssignmentAccount
             Else
                 ' An org that is a child of one of the account's orgs is also kept. Otherwise it
                 ' is replaced by the account's only org, or cleared when the account has several.
-                If (Not DAOCore.Organization.RecursiveParentSearch.DetermineIfAnyOrgIsParentForChild(orgGuid, testOrgGuids)) Then
+                If (Not Helpers.DAOCore.Organization.RecursiveParentSearch.DetermineIfAnyOrgIsParentForChild(orgGuid, testOrgGuids)) Then
                     If testOrgGuids.Count = 1 Then
                         orgGuid = testOrgGuids.ElementAt(0)
                     Else
@@ -152,7 +152,7 @@ Public Class BilledAssignmentAccount
 
                     ' The subscriber is filled only for Normal accounts, and only when the org had
                     ' to be replaced.
-                    If acctType = Account_Type.Normal Then
+                    If acctType = Schema.BillingAccount.Account_Type.Normal Then
                         Dim subscriberGuid = ResolveNewRowValues__GetSubscriberGuidForAccount(acctGuid)
                         If subscriberGuid <> Guid.Empty Then
                             p_modelState.HashTable(sch.Fn(BilledAssignmentAccounts.Fields.SubscriberGuid, True)) = subscriberGuid
@@ -190,9 +190,9 @@ Public Class BilledAssignmentAccount
                 Dim billingAcct As Table.Billing.Account.FieldValueClass = acctLoader.LoadBillingAccount(acctGuid)
                 ' Charge ratios are stored under bare field names, not schema names, for the
                 ' detail form.
-                p_modelState.HashTable(BillingAccount.Fields.OneTimeCharges.ToString()) = billingAcct.OneTimeCharges
-                p_modelState.HashTable(BillingAccount.Fields.RecurringCharges.ToString()) = billingAcct.RecurringCharges
-                p_modelState.HashTable(BillingAccount.Fields.CallCharges.ToString()) = billingAcct.CallCharges
+                p_modelState.HashTable(Schema.BillingAccount.Fields.Allow_One_Time_Charges.ToString()) = billingAcct.OneTimeCharges
+                p_modelState.HashTable(Schema.BillingAccount.Fields.Allow_Recurring_Charges.ToString()) = billingAcct.RecurringCharges
+                p_modelState.HashTable(Schema.BillingAccount.Fields.Allow_Call_Charges.ToString()) = billingAcct.CallCharges
             End Using
         End If
     End Sub
@@ -204,7 +204,7 @@ Public Class BilledAssignmentAccount
 
         Dim returnVal As New HashSet(Of Guid)
 
-        If acctType = Account_Type.Source Then
+        If acctType = Schema.BillingAccount.Account_Type.Source Then
             returnVal = ResolveNewRowValues_GetOrgsForAccount_ByAssoc(accountGuid)
         Else
             Dim subscriberGuid = ResolveNewRowValues__GetSubscriberGuidForAccount(accountGuid)
@@ -216,17 +216,17 @@ Public Class BilledAssignmentAccount
         Return returnVal
     End Function
     Private Function ResolveNewRowValues_GetOrgsForAccount_ByAssoc(ByVal bacGuid As Guid) As HashSet(Of Guid)
-        Dim sch As New BillingAccountOrgAssoc
+        Dim sch As New Schema.BillingAccountOrgAssoc
         Dim returnVal As New HashSet(Of Guid)
         Dim m_conMan As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
         Dim booSelect As ICommandBuilder = m_conMan.CreateCommandBuilder
 
         booSelect.AddSelectClause()
-        booSelect.AddRawSQLText(sch.Fn(BillingAccountOrgAssoc.Fields.OrganizationGuid, False))
+        booSelect.AddRawSQLText(sch.Fn(Schema.BillingAccountOrgAssoc.Fields.OrganizationGuid, False))
         booSelect.AddFromClause()
         booSelect.AddRawSQLText(sch.TableName)
         booSelect.AddWhereClause()
-        booSelect.AddSQLExpression(sch.Fn(BillingAccountOrgAssoc.Fields.BillingAccountGuid, False), "=", bacGuid, DbType.Guid)
+        booSelect.AddSQLExpression(sch.Fn(Schema.BillingAccountOrgAssoc.Fields.BillingAccountGuid, False), "=", bacGuid, DbType.Guid)
 
         Using cmd As System.Data.Common.DbCommand = booSelect.BuildDbCommand(True)
             Using reader As System.Data.Common.DbDataReader = m_conMan.ExecutionManager.ExecuteReader(cmd)
@@ -259,23 +259,23 @@ Public Class BilledAssignmentAccount
         Dim returnVal As New HashSet(Of Guid)
 
         If Not acctType.HasValue Then
-            Using loader = New DAOCore.Billing.AccountTypeLoader
+            Using loader = New Helpers.DAOCore.Billing.AccountTypeLoader
                 acctType = loader.LoadAccountType(bacGuid)
 
             End Using
         End If
 
-        If acctType.Value = Account_Type.Source Then
-            Dim sch As New BillingAccountSiteAssoc
+        If acctType.Value = Schema.BillingAccount.Account_Type.Source Then
+            Dim sch As New Schema.BillingAccountSiteAssoc
             Dim m_conMan As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
             Dim booSelect As ICommandBuilder = m_conMan.CreateCommandBuilder
 
             booSelect.AddSelectClause()
-            booSelect.AddRawSQLText(sch.Fn(BillingAccountSiteAssoc.Fields.SiteGuid, False))
+            booSelect.AddRawSQLText(sch.Fn(Schema.BillingAccountSiteAssoc.Fields.SiteGuid, False))
             booSelect.AddFromClause()
             booSelect.AddRawSQLText(sch.TableName)
             booSelect.AddWhereClause()
-            booSelect.AddSQLExpression(sch.Fn(BillingAccountSiteAssoc.Fields.BillingAccountGuid, False), "=", bacGuid, DbType.Guid)
+            booSelect.AddSQLExpression(sch.Fn(Schema.BillingAccountSiteAssoc.Fields.BillingAccountGuid, False), "=", bacGuid, DbType.Guid)
 
             Using cmd As System.Data.Common.DbCommand = booSelect.BuildDbCommand(True)
                 Using reader As System.Data.Common.DbDataReader = m_conMan.ExecutionManager.ExecuteReader(cmd)
@@ -339,11 +339,11 @@ Public Class BilledAssignmentAccount
         Dim booSelect As ICommandBuilder = m_conMan.CreateCommandBuilder
 
         booSelect.AddSelectClause()
-        booSelect.AddRawSQLText(sch.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGuid, False))
+        booSelect.AddRawSQLText(sch.Fn(Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGuid, False))
         booSelect.AddFromClause()
         booSelect.AddRawSQLText(sch.TableName)
         booSelect.AddWhereClause()
-        booSelect.AddSQLExpression(sch.Fn(BillingAccountSubscriberAssoc.Fields.BillingAccountGuid, False), "=", bacGuid, DbType.Guid)
+        booSelect.AddSQLExpression(sch.Fn(Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGuid, False), "=", bacGuid, DbType.Guid)
 
         Using cmd As System.Data.Common.DbCommand = booSelect.BuildDbCommand(True)
             Using reader As System.Data.Common.DbDataReader = m_conMan.ExecutionManager.ExecuteReader(cmd)
@@ -363,11 +363,11 @@ Public Class BilledAssignmentAccount
         Dim booSelect As ICommandBuilder = m_conMan.CreateCommandBuilder
 
         booSelect.AddSelectClause()
-        booSelect.AddRawSQLText(sch.Fn(BillingAccountOrgAssoc.Fields.BillingAccountGuid, False))
+        booSelect.AddRawSQLText(sch.Fn(Schema.BillingAccountOrgAssoc.Fields.BillingAccountGuid, False))
         booSelect.AddFromClause()
         booSelect.AddRawSQLText(sch.TableName)
         booSelect.AddWhereClause()
-        booSelect.AddSQLExpression(sch.Fn(BillingAccountOrgAssoc.Fields.OrganizationGuid, False), "=", orgGuid, DbType.Guid)
+        booSelect.AddSQLExpression(sch.Fn(Schema.BillingAccountOrgAssoc.Fields.OrganizationGuid, False), "=", orgGuid, DbType.Guid)
 
         Using cmd As System.Data.Common.DbCommand = booSelect.BuildDbCommand(True)
             Using reader As System.Data.Common.DbDataReader = m_conMan.ExecutionManager.ExecuteReader(cmd)
@@ -424,7 +424,7 @@ Public Class BilledAssignmentAccount
         tempModelState.HashTable("SearchController_UseSearchOnDemand") = True
         ' The DoList override reads this charge type key instead of looking the type up by GUID,
         ' which here is Guid.Empty.
-        tempModelState.HashTable(BilledAssignment.Fields.ChargeType.ToString) = DTO.Table.BilledAssignment.ItemType.CallNumber
+        tempModelState.HashTable(Schema.BilledAssignment.Fields.ChargeType.ToString) = DTO.Table.BilledAssignment.ItemType.CallNumber
         Me.DoList(tempModelState)
 
         Dim tempds As DataSet = DirectCast(tempModelState.HashTable("DataSet"), DataSet)
@@ -435,7 +435,7 @@ Public Class BilledAssignmentAccount
         ' otherwise it is hidden.
         Display.Properties.ColumnVisible(listTable.Columns(BilledAssignmentAccounts.Fields.ChargeType.ToString), True) = booIncludeAllChargeTypes
 
-        Using cmdLoadMgmt = New DAOCore.Billing.LoadAccountManagementForAssignment
+        Using cmdLoadMgmt = New Helpers.DAOCore.Billing.LoadAccountManagementForAssignment
             cmdLoadMgmt.LoadTableMultipleValues(numberGuids, listTable)
         End Using
 
@@ -475,7 +475,7 @@ Public Class BilledAssignmentAccount
         Dim siteGuidFound As Boolean = False
         Using conMan = connectionManager.CreateConnectionManager(ConnectionInitializationBehavior.TransactionNotNeeded)
             Using cmdLoadAssnGuid = CreateLoadAssnGuidCommand(conMan)
-                Using cmdCreate = New DAOCore.Billing.CreateBilledAssignment(conMan)
+                Using cmdCreate = New Helpers.DAOCore.Billing.CreateBilledAssignment(conMan)
                     Using cmdLookupPrimarySiteGuidForListing = New GetPrimaryBillingSiteForNumberPlanListingGUID(conMan)
 
 
@@ -577,7 +577,7 @@ Public Class BilledAssignmentAccount
     Protected Overrides Sub DoInsertBegin(ByVal p_modelState As Utilities.ModelState)
         Dim dt As DataTable
         Dim scmBask As BilledAssignmentAccounts
-        Dim scmBAS As BilledAssignment
+        Dim scmBAS As Schema.BilledAssignment
         Dim dropdownTable As DataTable
         Dim referenceColumn As DataColumn
 
@@ -591,11 +591,11 @@ Public Class BilledAssignmentAccount
 
             ' Get the schemas
             scmBask = New BilledAssignmentAccounts
-            scmBAS = New BilledAssignment
+            scmBAS = New Schema.BilledAssignment
 
             ' Build the new column for the dropdown
             Display.Properties.ColumnVisible(dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)), True) = True
-            dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)).Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(BilledAssignment.Fields.BilledAssignmentGuid, False))
+            dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)).Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(Schema.BilledAssignment.Fields.BilledAssignmentGuid, False))
             Display.Properties.ColumnIsDropdown(dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False))) = True
 
             ' This dropdown table is added with columns only; no rows are filled here.
@@ -605,16 +605,16 @@ Public Class BilledAssignmentAccount
             DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Add(dropdownTable)
 
             ' Build the new column for the dropdown
-            dt.Columns.Add(scmBAS.Fn(BilledAssignment.Fields.ChargeType, False))
-            referenceColumn = dt.Columns(scmBAS.Fn(BilledAssignment.Fields.ChargeType, False))
-            referenceColumn.Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(BilledAssignment.Fields.ChargeType, False))
+            dt.Columns.Add(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
+            referenceColumn = dt.Columns(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
+            referenceColumn.Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
             ' Each imported row must then supply a charge type.
             referenceColumn.AllowDBNull = False
             referenceColumn = Nothing
 
-            Display.Properties.ColumnIsDropdown(dt.Columns(scmBAS.Fn(BilledAssignment.Fields.ChargeType, False))) = True
+            Display.Properties.ColumnIsDropdown(dt.Columns(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))) = True
             Dim ddMadge As New DropdownHelper
-            DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Add(ddMadge.BuildEnumDropdown(scmBAS.Fn(BilledAssignment.Fields.ChargeType, False), GetType(DTO.Table.BilledAssignment.ItemType)))
+            DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Add(ddMadge.BuildEnumDropdown(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False), GetType(DTO.Table.BilledAssignment.ItemType)))
 
             ' Free these resources.
             dt = Nothing
@@ -629,7 +629,7 @@ Public Class BilledAssignmentAccount
         Dim ds As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
         Dim billAssnSchema As New Schema.BilledAssignment
         ' Remove the bas.chargetype column
-        If ds.Tables(0).Columns.Contains(billAssnSchema.Fn(BilledAssignment.Fields.ChargeType, False)) Then ds.Tables(0).Columns.Remove(billAssnSchema.Fn(BilledAssignment.Fields.ChargeType, False))
+        If ds.Tables(0).Columns.Contains(billAssnSchema.Fn(Schema.BilledAssignment.Fields.ChargeType, False)) Then ds.Tables(0).Columns.Remove(billAssnSchema.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
         ds = Nothing
 
         MyBase.DoInsert(p_modelState)
@@ -684,7 +684,7 @@ Public Class BilledAssignmentAccount
         Dim assnType As DTO.Table.BilledAssignment.ItemType
         Dim fieldName As String
 
-        fieldName = BilledAssignment.Fields.ChargeType.ToString
+        fieldName = Schema.BilledAssignment.Fields.ChargeType.ToString
         If p_modelState.HashTable.Contains(fieldName) Then
             assnType = CType(p_modelState.HashTable(fieldName), DTO.Table.BilledAssignment.ItemType)
         Else
@@ -694,7 +694,7 @@ Public Class BilledAssignmentAccount
         End If
 
         ' Stored back so that the model state carries the type that was used.
-        p_modelState.HashTable(BilledAssignment.Fields.ChargeType.ToString) = assnType
+        p_modelState.HashTable(Schema.BilledAssignment.Fields.ChargeType.ToString) = assnType
         Dim hide_orgGuid As Boolean = False
         Dim hide_subscriberGuid As Boolean = False
 
@@ -805,8 +805,8 @@ Public Class BilledAssignmentAccount
         Dim accountSchema As New BilledAssignmentAccounts
         Dim circuitFieldName = accountSchema.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)
 
-        Dim acctSchema As New BillingAccount
-        Dim bilSchema As New BilledAssignment
+        Dim acctSchema As New Schema.BillingAccount
+        Dim bilSchema As New Schema.BilledAssignment
         Dim setValAcctGUID = accountSchema.Fn(BilledAssignmentAccounts.Fields.BillingAccountGuid, False)
         Dim circuitSch As New Schema.Circuit
         Dim circuitValue = circuitSch.Fn(Schema.Circuit.Fields.CircuitGuid, False)
@@ -883,18 +883,18 @@ Public Class BilledAssignmentAccount
         Dim schAccountList As New View.AccountConsolidatedList
 
         booCmd.AddRawSQLText("SELECT DISTINCT ")
-        Dim valueKey As String = schAccountList.Fn(View.BaseAccountConsolidation.Fields.OrganizationGUID, False)
+        Dim valueKey As String = schAccountList.Fn(View.BaseAccountConsolidation.Fields.OrgGUID, False)
         booCmd.AddRawSQLText(valueKey & " AS ValueKEY,")
-        booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.OrganizationName, False) & " AS DataVALUE,")
+        booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.Organization_Name, False) & " AS DataVALUE,")
         booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.AccountGUID, False))
         booCmd.AddRawSQLText(" FROM " & schAccountList.ViewName)
-        Dim groOrgSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.And_Operator)
+        Dim groOrgSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         groOrgSearch.AddItemToSearch(New Utilities.Search.Item(schAccountList.Fn(View.BaseAccountConsolidation.Fields.BillingAccountGUID, False), "=", acctGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         Helpers.Utility.ModelHelper.AddDropdownFilterGuidHashSetToSearch(p_modelState, groOrgSearch, valueKey)
         booCmd.AddWhereClauseFromSearchGroup(groOrgSearch, True)
 
         booCmd.AddRawSQLText(" ORDER BY ")
-        booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.OrganizationName, False))
+        booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.Organization_Name, False))
 
         Using cmd As System.Data.Common.DbCommand = booCmd.BuildDbCommand(True)
             Dim tableName = DropDowns.DropDownTableName(orgGuidFN)
@@ -918,7 +918,7 @@ Public Class BilledAssignmentAccount
     End Sub
 
     Private Sub GetDropdown_OrganizationGUID_NoFilter(ByVal p_modelState As Utilities.ModelState, ByVal schBillAssnAccount As BilledAssignmentAccounts)
-        Dim dd As New DAOCore.Organization.Dropdown(p_modelState)
+        Dim dd As New Helpers.DAOCore.Organization.Dropdown(p_modelState)
         Dim dt As DataTable = dd.LoadDropdown()
         Dim orgGuidFN = schBillAssnAccount.Fn(BilledAssignmentAccounts.Fields.OrganizationGuid, False)
         Dim tableName = DropDowns.DropDownTableName(orgGuidFN)
@@ -989,10 +989,10 @@ Public Class BilledAssignmentAccount
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
 
         ' Subscribers are shown as "Last, First", built with SQL string concatenation using +.
-        Dim valueKey = schMainSub.Fn(SubscriberMain.Fields.LastName, False) & " + ', ' + " & schMainSub.Fn(SubscriberMain.Fields.FirstName, False)
+        Dim valueKey = schMainSub.Fn(SubscriberMain.Fields.Last_Name, False) & " + ', ' + " & schMainSub.Fn(SubscriberMain.Fields.First_Name, False)
         Dim sqlBuilder = DropDowns.BuildGenericDropdownSelectSql(helper, schMainSub.Fn(SubscriberMain.Fields.SubscriberGuid, False), {valueKey}, schMainSub.TableName, True)
 
-        Dim groSiteSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.And_Operator)
+        Dim groSiteSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' Subscribers are limited to the row's site, and also to its org when one is set.
         groSiteSearch.AddItemToSearch(New Utilities.Search.Item(schMainSub.Fn(SubscriberMain.Fields.SiteGUID, False), "=", siteGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         If orgGuid <> Guid.Empty Then
@@ -1062,7 +1062,7 @@ Public Class BilledAssignmentAccount
                     columnHash.Add(item.NameInView)
                 End If
             Next
-            serviceLog.UpdateMessage("Finding duplicate values", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            serviceLog.UpdateMessage("Finding duplicate values", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             booCmd.AddRawSQLText(Join(columnHash.ToArray, ","))
             Dim listAccountManagement As New List(Of Guid)
             Using cmd = booCmd.BuildDbCommand(True)
@@ -1118,7 +1118,7 @@ Public Class BilledAssignmentAccount
 
             ' All guids are gathered before any delete runs, so the reader is already closed when
             ' deleting starts.
-            serviceLog.UpdateMessage("Removing duplicates.  Total found = " & listAccountManagement.Count.ToString, DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            serviceLog.UpdateMessage("Removing duplicates.  Total found = " & listAccountManagement.Count.ToString, DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             serviceLog.CurrentRecord = 0
 
             Using deleteHelper As New SystemHelper.Accounting.BilledAssignmentAccountDeleteHelper(Me)

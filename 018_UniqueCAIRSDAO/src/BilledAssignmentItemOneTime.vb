@@ -65,11 +65,11 @@ Public Class BilledAssignmentItemOneTime
   Private Sub Do_OneTimeBilledSummary(modState As ModelState)
 
     'Create a search group to filter on the billing account guid
-    Dim searchGroup As Group = DirectCast(modState.HashTable("SearchController_SearchGroup"), Group)
+    Dim searchGroup As Search.Group = DirectCast(modState.HashTable("SearchController_SearchGroup"), Search.Group)
     ' A group created here is not put back on the model state; it is only used by the two
     ' queries below.
     If searchGroup Is Nothing Then
-      searchGroup = New Group(SearchOperator.AND)
+      searchGroup = New Search.Group(SearchOperator.AND)
     End If
 
     'We need to use the EquipmentServiceAssignedList schema get all of the billing info.  The "ParentBillingAccount" property
@@ -185,9 +185,9 @@ Public Class BilledAssignmentItemOneTime
     Dim ListDetails As New DisplayListDetails
 
     'Create a search group to filter on the billing account guid (the search is for the list - not the LoadOnDemand Total.  We just want the parent guid property).
-    Dim searchGroup As Group = DirectCast(modState.HashTable("SearchController_SearchGroup"), Group)
+    Dim searchGroup As Search.Group = DirectCast(modState.HashTable("SearchController_SearchGroup"), Search.Group)
     If searchGroup Is Nothing Then
-      searchGroup = New Group(SearchOperator.AND)
+      searchGroup = New Search.Group(SearchOperator.AND)
       ' Stored back so the filter added below is on the model state passed to DoList.
       modState.HashTable.Add("SearchController_SearchGroup", searchGroup)
     End If

@@ -64,11 +64,11 @@ Public Class BilledAssignmentItemRecurring
   Private Sub Do_RecurringBilledSummary(modState As ModelState)
 
     'Create a search group to filter on the billing account guid
-    Dim searchGroup As Group = DirectCast(modState.HashTable("SearchController_SearchGroup"), Group)
+    Dim searchGroup As Search.Group = DirectCast(modState.HashTable("SearchController_SearchGroup"), Search.Group)
     ' A group created here is not put back on the model state; it is only used by the two
     ' queries below.
     If searchGroup Is Nothing Then
-      searchGroup = New Group(SearchOperator.AND)
+      searchGroup = New Search.Group(SearchOperator.AND)
     End If
 
     'We need to use the EquipmentServiceAssignedList schema get all of the billing info.  The "ParentBillingAccount" property
@@ -184,9 +184,9 @@ Public Class BilledAssignmentItemRecurring
     Dim ListDetails As New DisplayListDetails
 
     'Create a search group to filter on the billing account guid (the search is for the list - not the LoadOnDemand Total.  We just want the parent guid property).
-    Dim searchGroup As Group = TryCast(modState.HashTable("SearchController_SearchGroup"), Group)
+    Dim searchGroup As Search.Group = TryCast(modState.HashTable("SearchController_SearchGroup"), Search.Group)
     If searchGroup Is Nothing Then
-      searchGroup = New Group(SearchOperator.AND)
+      searchGroup = New Search.Group(SearchOperator.AND)
       ' Stored back so the filter added below is on the model state passed to DoList.
       modState.HashTable.Add("SearchController_SearchGroup", searchGroup)
     End If

@@ -28,7 +28,7 @@ Partial Friend Class BillExecution
 #Region " Recurring charges "
 
         Private Sub ExecuteBill__RecurringCharges_BillItems(ByVal newBillRecord As BillHistoryRecord, ByVal accountReader As BillAccountReader,
-                                                                ByVal accountGuid As Guid, ByVal cnxBillItem As DAOCore.IConnectionManager,
+                                                                ByVal accountGuid As Guid, ByVal cnxBillItem As Root.DAOCore.IConnectionManager,
                                                                 ByVal billAssnGuid As Guid,
                                                                 ByVal lstRecurring As IEnumerable(Of DTO.View.EquipmentServiceBilledRecurringHistory.DTOBasic),
                                                                 ByVal orgGuid As Guid, ByVal siteGuid As Guid)
@@ -117,7 +117,7 @@ Partial Friend Class BillExecution
         End Sub
 
         Private Sub ExecuteBill__RecurringCharges_BillSingleItem(ByVal newBillRecord As BillHistoryRecord, ByVal accountReader As BillAccountReader,
-                                                                 ByVal accountGuid As Guid, ByVal cnxBillItem As DAOCore.IConnectionManager,
+                                                                 ByVal accountGuid As Guid, ByVal cnxBillItem As Root.DAOCore.IConnectionManager,
                                                                  ByVal chargeValues As RecurringChargeItemValues,
                                                                  ByVal orgGuid As Guid, ByVal siteGuid As Guid, ByVal isReimbursable As Boolean, ByVal typeOfServiceOverride As Common.Helpers.DAOCore.Billing.TypeOfServiceAllRecordLoader.TypeOfServiceDTO)
             ' Accounts whose billing starts after this run's bill-to date get nothing for this
@@ -281,12 +281,12 @@ Partial Friend Class BillExecution
 
         Private Sub ExecuteBill__RecurringCharges_BillSingleItem_AddRecord(ByVal newBillRecord As BillHistoryRecord,
                                                                            ByVal accountGuid As Guid, ByVal itemGuid As Guid, ByVal recurringCost As Decimal,
-                                                                           ByVal cnx As DAOCore.IConnectionManager,
+                                                                           ByVal cnx As Root.DAOCore.IConnectionManager,
                                                                            ByVal billFromDate As Date, ByVal billToDate As Date,
                                                                            ByVal accountReader As BillAccountReader,
                                                                            ByVal orgGuid As Guid, ByVal siteGuid As Guid, ByVal isReimbursable As Boolean, ByVal typeOfServiceOverride As Common.Helpers.DAOCore.Billing.TypeOfServiceAllRecordLoader.TypeOfServiceDTO)
             Dim SVBR As EquipmentServiceBilledRecurring
-            Dim cmd As DAOCore.ICommandBuilder
+            Dim cmd As Root.DAOCore.ICommandBuilder
 
             ' In balance-only mode no row is inserted, but the totals on the history record below
             ' are still added to.

@@ -23,16 +23,16 @@ Public Class BillingAccount
         helper.SourceSchema = New Common.Schema.BillingAccount
 
         ' Set sorting
-        helper.PrimarySortField = Schema.BillingAccount.Fields.AccountNumber.ToString
+        helper.PrimarySortField = Schema.BillingAccount.Fields.Account_Number.ToString
 
         ' Set cross reference for works done in the billing setion
         helper.BilledAssignmentAssocSchema = New Common.Schema.BilledAssignmentBACAssoc
 
         ' Get the primary field name
-        helper.BilledAssignmentPrimaryNameField = Schema.BillingAccount.Fields.AccountNumber.ToString
+        helper.BilledAssignmentPrimaryNameField = Schema.BillingAccount.Fields.Account_Number.ToString
 
         ' Finally, set the component name
-        helper.ComponentName = Schema.BillingAccount.Fields.AccountNumber.ToString
+        helper.ComponentName = Schema.BillingAccount.Fields.Account_Number.ToString
 
         ' Set the insert/update display
         helper.Displays.InsertUpdate = "BillingAccount.InsertUpdate"
@@ -218,7 +218,7 @@ Public Class BillingAccount
             searchGroup.AddGroupToSearch(clientCodeSearchGroup)
         End If
 
-        Dim isForTroubleField = displayList.SchemaRef.Fn(Common.Schema.View.WorkOrderListView.Fields.IsTrouble, False)
+        Dim isForTroubleField = displayList.SchemaRef.Fn(Common.Schema.View.WorkOrderListView.Fields.IsTroubleTicket, False)
         ' IsTrouble equal to the flag splits one view into the orders list (False) and the
         ' troubles list (True).
         searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(
@@ -251,23 +251,23 @@ Public Class BillingAccount
         ' The inputs are keyed by the view's own field names, so the caller must fill the
         ' model state with exactly those keys. CDate and CType throw if any key is missing or
         ' holds the wrong type.
-        Dim extnumber As String = CStr(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.ExtNumber, False)))
-        Dim billfromdate As Date = CDate(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillFromDate, False)))
-        Dim billtodate As Date = CDate(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillToDate, False)))
-        Dim billingaccountguid As Guid = CType(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillingAccount_GUID, False)), Guid)
+        Dim extnumber As String = CStr(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Extension, False)))
+        Dim billfromdate As Date = CDate(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Bill_From_Date, False)))
+        Dim billtodate As Date = CDate(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Bill_To_Date, False)))
+        Dim billingaccountguid As Guid = CType(p_modelState.HashTable(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillingAccountGUID, False)), Guid)
 
         Dim dbHelper As New Unique.CAIRS.DAO.DAOHelper(Nothing, Nothing, Nothing)
         Dim comBuilder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(dbHelper)
         comBuilder.AddRawSQLText("SELECT * FROM ")
         comBuilder.AddRawSQLText(BHOTeq.ViewName)
         comBuilder.AddRawSQLText(" WHERE ")
-        comBuilder.AddSQLExpression(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.ExtNumber, False), "=", extnumber, DbType.String)
+        comBuilder.AddSQLExpression(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Extension, False), "=", extnumber, DbType.String)
         comBuilder.AddRawSQLText(" AND ")
         ' BETWEEN includes both bounds, so a charge whose bill-to date equals either bound is
         ' returned. Only the bill-to date is tested against the range.
-        comBuilder.AddRawSQLText(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillToDate, False) & " BETWEEN '" & billfromdate.ToShortDateString & "' AND '" & billtodate.ToShortDateString & "'")
+        comBuilder.AddRawSQLText(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Bill_To_Date, False) & " BETWEEN '" & billfromdate.ToShortDateString & "' AND '" & billtodate.ToShortDateString & "'")
         comBuilder.AddRawSQLText(" AND ")
-        comBuilder.AddSQLExpression(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillingAccount_GUID, False), "=", billingaccountguid, DbType.Guid)
+        comBuilder.AddSQLExpression(BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillingAccountGUID, False), "=", billingaccountguid, DbType.Guid)
 
         Dim dbcom As DbCommand
         dbcom = comBuilder.BuildDbCommand(True)
@@ -286,9 +286,9 @@ Public Class BillingAccount
         Dim column As DataColumn
         For Each column In ds.Tables(BHOTeq.ViewName).Columns
             Select Case column.ColumnName
-                Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillFromDate, False)
+                Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Bill_From_Date, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
-                Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.BillToDate, False)
+                Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Bill_To_Date, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
                 Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.ChargeAmount, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.Currency
@@ -306,7 +306,7 @@ Public Class BillingAccount
         Dim activityView As New Schema.View.UserActivityLogRecordList
         Dim bacSchema As New Schema.BillingAccount
         ' Backfills every account whose created date is NULL, not only the account in view.
-        Dim searchItem As New Unique.Utilities.Search.Item(bacSchema.Fn(Schema.BillingAccount.Fields.CreatedDate, False), " IS ", System.DBNull.Value, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
+        Dim searchItem As New Unique.Utilities.Search.Item(bacSchema.Fn(Schema.BillingAccount.Fields.Created_Date, False), " IS ", System.DBNull.Value, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
         Dim tableBillingAccount As DataTable = MyBase.DoSelectWithoutDisplay(bacSchema.TableName, searchItem, True, Nothing, 0, "*", Nothing, False)
         Dim BACGUID As Guid
         Dim CreatedDate As String
@@ -330,7 +330,7 @@ Public Class BillingAccount
         Dim activityView As New Schema.View.UserActivityLogRecordList
         Dim billingAccountGUIDField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.UserActivity_RecordGuid)
         Dim operationField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.UserActivity_Operation)
-        Dim activityDateField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.UserActivity_ActivityDate)
+        Dim activityDateField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.Activity_Date)
         Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
 
         Dim searchItemGUID As New Unique.Utilities.Search.Item(billingAccountGUIDField, "=", bacGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
@@ -364,7 +364,7 @@ Public Class BillingAccount
         Dim comBuilder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(dbHelper)
         Dim bacSchema As New Schema.BillingAccount
         Dim bacGUIDField As String = bacSchema.Fn(Schema.BillingAccount.Fields.GUID, False)
-        Dim createdDateField As String = bacSchema.Fn(Schema.BillingAccount.Fields.CreatedDate, False)
+        Dim createdDateField As String = bacSchema.Fn(Schema.BillingAccount.Fields.Created_Date, False)
 
         comBuilder.AddRawSQLText("UPDATE " & bacSchema.TableName & " SET ")
 
@@ -384,21 +384,21 @@ Public Class BillingAccount
         Dim BHRecureq As New Common.Schema.View.BilledHistoryRecurEquipmentByExtDate
         ' Same query and formatting as the one-time charges, against the recurring charges
         ' view.
-        Dim extnumber As String = CStr(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.ExtNumber, False)))
-        Dim billfromdate As Date = CDate(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillFromDate, False)))
-        Dim billtodate As Date = CDate(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillToDate, False)))
-        Dim billingaccountguid As Guid = CType(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillingAccount_GUID, False)), Guid)
+        Dim extnumber As String = CStr(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Extension, False)))
+        Dim billfromdate As Date = CDate(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Bill_From_Date, False)))
+        Dim billtodate As Date = CDate(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Bill_To_Date, False)))
+        Dim billingaccountguid As Guid = CType(p_modelState.HashTable(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillingAccountGUID, False)), Guid)
 
         Dim dbHelper As New Unique.CAIRS.DAO.DAOHelper(Nothing, Nothing, Nothing)
         Dim comBuilder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(dbHelper)
         comBuilder.AddRawSQLText("SELECT * FROM ")
         comBuilder.AddRawSQLText(BHRecureq.ViewName)
         comBuilder.AddRawSQLText(" WHERE ")
-        comBuilder.AddSQLExpression(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.ExtNumber, False), "=", extnumber, DbType.String)
+        comBuilder.AddSQLExpression(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Extension, False), "=", extnumber, DbType.String)
         comBuilder.AddRawSQLText(" AND ")
-        comBuilder.AddRawSQLText(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillToDate, False) & " BETWEEN '" & billfromdate.ToShortDateString & "' AND '" & billtodate.ToShortDateString & "'")
+        comBuilder.AddRawSQLText(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Bill_To_Date, False) & " BETWEEN '" & billfromdate.ToShortDateString & "' AND '" & billtodate.ToShortDateString & "'")
         comBuilder.AddRawSQLText(" AND ")
-        comBuilder.AddSQLExpression(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillingAccount_GUID, False), "=", billingaccountguid, DbType.Guid)
+        comBuilder.AddSQLExpression(BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillingAccountGUID, False), "=", billingaccountguid, DbType.Guid)
 
         Dim dbcom As DbCommand
         dbcom = comBuilder.BuildDbCommand(True)
@@ -413,9 +413,9 @@ Public Class BillingAccount
         Dim column As DataColumn
         For Each column In ds.Tables(BHRecureq.ViewName).Columns
             Select Case column.ColumnName
-                Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillFromDate, False)
+                Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Bill_From_Date, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
-                Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.BillToDate, False)
+                Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Bill_To_Date, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
                 Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.ChargeAmount, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.Currency
@@ -436,9 +436,9 @@ Public Class BillingAccount
         tbl.TableName = BAfeatureschema.TableName
 
         ' The account type is shown as read-only plain text rather than as a dropdown.
-        Common.Display.Properties.ColumnReadOnly(tbl.Columns(BAfeatureschema.Fn(Schema.BillingAccount.Fields.AccountType, False))) = True
-        Common.Display.Properties.ColumnIsDropdown(tbl.Columns(BAfeatureschema.Fn(Schema.BillingAccount.Fields.AccountType, False))) = False
-        Common.Display.Properties.ColumnHiddenInSearch(tbl.Columns(BAfeatureschema.Fn(Schema.BillingAccount.Fields.AccountType, False))) = False
+        Common.Display.Properties.ColumnReadOnly(tbl.Columns(BAfeatureschema.Fn(Schema.BillingAccount.Fields.Account_Type, False))) = True
+        Common.Display.Properties.ColumnIsDropdown(tbl.Columns(BAfeatureschema.Fn(Schema.BillingAccount.Fields.Account_Type, False))) = False
+        Common.Display.Properties.ColumnHiddenInSearch(tbl.Columns(BAfeatureschema.Fn(Schema.BillingAccount.Fields.Account_Type, False))) = False
         ' This runs after the column properties are set, because those lookups use the
         ' schema's column names.
         Common.Display.Utilities.RemoveUnderscoresFromColumnNames(ds)
@@ -466,10 +466,10 @@ Public Class BillingAccount
         Dim paymentStatusView As New Schema.View.BillingAccountPaymentStatus
         Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
 
-        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.BillingAccountFunding_CheckStatus), "=", Schema.BillingAccountFunding.CheckStatus.IRS_Execute_on_File, DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.BillingAccountFunding_CheckStatus), "=", DTO.Table.BillingAccountFunding.CheckStatus.IRS_Execute_on_File, DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         ' Results are ordered by account number.
-        DoList(p_modelState, searchGroup, "BillingAccount.List.ByBadPayment", " ORDER BY " & paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.BillingAccount_AccountNumber), Nothing)
+        DoList(p_modelState, searchGroup, "BillingAccount.List.ByBadPayment", " ORDER BY " & paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.Account_Number), Nothing)
     End Sub
 
     Private Sub DoListUnofficialBillSummary(ByVal p_modelState As Utilities.ModelState)
@@ -505,7 +505,7 @@ Public Class BillingAccount
         BillingPeriodsDs = dbHelper.DB.ExecuteDataSet(dbcom)
         ' The two dates are added only when the billed history row exists. Hashtable.Add
         ' throws if either key is already present.
-        If IsDatasetWithRows(BillingPeriodsDs) Then
+        If ADOMod.IsDatasetWithRows(BillingPeriodsDs) Then
             p_modelState.HashTable.Add("BillingStartDate", BillingPeriodsDs.Tables(0).Rows(0).Item(Billed_History.Fn(Common.Schema.BilledHistory.Fields.BillingStartDate, False)))
             p_modelState.HashTable.Add("BillingEndDate", BillingPeriodsDs.Tables(0).Rows(0).Item(Billed_History.Fn(Common.Schema.BilledHistory.Fields.BillingEndDate, False)))
         End If
@@ -521,7 +521,7 @@ Public Class BillingAccount
         comBuilder.AddRawSQLText(" FROM ")
         comBuilder.AddRawSQLText(billedHistorySchema.TableName)
         comBuilder.AddRawSQLText(" WHERE (")
-        comBuilder.AddSQLExpression(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.BillingAccount_GUID, False), " = ", p_modelState.HashTable("BillingAccountGUID"), DbType.Guid)
+        comBuilder.AddSQLExpression(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID, False), " = ", p_modelState.HashTable("BillingAccountGUID"), DbType.Guid)
         comBuilder.AddRawSQLText(") AND (")
         Dim subcomBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         subcomBuilder.AddRawSQLText("(SELECT MAX(")
@@ -531,7 +531,7 @@ Public Class BillingAccount
         subcomBuilder.AddRawSQLText(billedHistorySchema.TableName)
         subcomBuilder.AddRawSQLText(" AS BilledHistory_1")
         subcomBuilder.AddRawSQLText(" WHERE (")
-        subcomBuilder.AddSQLExpression(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.BillingAccount_GUID, False), " = ", p_modelState.HashTable("BillingAccountGUID"), DbType.Guid)
+        subcomBuilder.AddSQLExpression(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID, False), " = ", p_modelState.HashTable("BillingAccountGUID"), DbType.Guid)
         subcomBuilder.AddRawSQLText("))")
         ' The subquery is built only to take its text; its parameters are not copied. The text
         ' therefore relies on using the same parameter name as the outer filter on the same
@@ -545,7 +545,7 @@ Public Class BillingAccount
         BilledHistoryCols = dbHelper.DB.ExecuteDataSet(dbcom1)
         ' DataTable is set only when rows exist, so an account with no history leaves the key
         ' absent.
-        If IsDatasetWithRows(BilledHistoryCols) Then
+        If ADOMod.IsDatasetWithRows(BilledHistoryCols) Then
             p_modelState.HashTable.Add("DataTable", BilledHistoryCols.Tables(0))
         End If
     End Sub
@@ -554,7 +554,7 @@ Public Class BillingAccount
         DoList(p_modelState,
                "BillingAccount.List.ByOverdueStatus",
                Nothing,
-               " ORDER BY " & View.AccountDaysPastDue.Fields.AccountNumber.ToString)
+               " ORDER BY " & View.AccountDaysPastDue.Fields.Account_Number.ToString)
     End Sub
 
     Private Sub DoListByOverdueStatusSummary(ByVal p_modelState As Utilities.ModelState)
@@ -568,7 +568,7 @@ Public Class BillingAccount
         DoList(p_modelState,
                "BillingAccount.List.ByBuilding",
                Nothing,
-               " ORDER BY " & View.AccountByBuildingAndRoom.Fields.AccountNumber.ToString)
+               " ORDER BY " & View.AccountByBuildingAndRoom.Fields.Account_Number.ToString)
     End Sub
 
     Private Sub DoListByBuildingSummary(ByVal p_modelState As Utilities.ModelState)
@@ -583,13 +583,13 @@ Public Class BillingAccount
         ' Sorted by account number, then by first step date within each account.
         DoList(p_modelState,
             "BillingAccount.List.PendingStatusChange", Nothing,
-            " ORDER BY " & Schema.BillingAccount.Fields.AccountNumber.ToString & "," &
+            " ORDER BY " & Schema.BillingAccount.Fields.Account_Number.ToString & "," &
             View.AccountsPendingStatusChange.AdditionalFields.FirstStepExecDate.ToString)
     End Sub
     Private Sub ListTCOorSubscriberAccounts(ByVal p_modelState As Utilities.ModelState)
         DoList(p_modelState, "BillingAccount.List.ByTCOorSubscriber",
         Nothing,
-        " ORDER BY " & View.BaseAccountConsolidation.Fields.AccountNumber.ToString)
+        " ORDER BY " & View.BaseAccountConsolidation.Fields.Account_Number.ToString)
     End Sub
 
     ''' <summary>
@@ -633,14 +633,14 @@ Public Class BillingAccount
         Dim consolidatedListView As New Schema.View.AccountConsolidatedList
 
         Dim guidInAccountConsolidatedListView As String = consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.GUID, False)
-        Dim billAcctColName As String = consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Account_AccountNumber, False)
+        Dim billAcctColName As String = consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Account_Number, False)
         Dim searchItem As New Unique.Utilities.Search.Item(guidInAccountConsolidatedListView, "=",
             accountGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
 
         'Note that we are using the column values with the alias names from the schema per view.
         Dim columnNames = " DISTINCT " & consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.GUID, False) & ", " &
-            consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.AccountNumber, False) & ", " &
-            consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Organization_GUID, False) & ", " &
+            consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Account_Number, False) & ", " &
+            consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.OrgGUID, False) & ", " &
             consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Organization_Name, False) & ", " &
             billAcctColName & ", " &
             consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Account_GUID, False) & ", " &
@@ -652,14 +652,14 @@ Public Class BillingAccount
         ' The table takes the dropdown name of the work order organisation field, so displays
         ' bind it as that field's dropdown. ValueKEY holds the organisation GUID and DataVALUE
         ' holds its name.
-        Dim tableZ As DataTable = New DataTable(Display.Properties.DropDownTableName(WorkOrderMainSchema.Fn(Schema.WorkOrderMain.Fields.Organization_GUID, False)))
+        Dim tableZ As DataTable = New DataTable(Display.Properties.DropDownTableName(WorkOrderMainSchema.Fn(Schema.WorkOrderMain.Fields.OrganizationGUID, False)))
         tableZ.Columns.Add("ValueKEY")
         tableZ.Columns.Add("DataVALUE")
         tableZ.Columns.Add(billAcctColName)
 
         Dim newDataRow As DataRow
         If tableConsolidatedList.Rows.Count > 0 Then
-            Dim strValueKey As String = consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Organization_GUID, False)
+            Dim strValueKey As String = consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.OrgGUID, False)
             Dim strDataValue As String = consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Organization_Name, False)
 
             For Each currentRow As DataRow In tableConsolidatedList.Rows
@@ -693,7 +693,7 @@ Public Class BillingAccount
         Dim groupx As Utilities.Search.Group = New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
 
         ' Add an item that returns records matching this guid
-        Dim strGuid As String = Schema.View.BillingAccountList.Fields.Subscriber_GUID.ToString
+        Dim strGuid As String = Schema.View.BillingAccountList.Fields.SubscriberGUID.ToString
         groupx.AddItemToSearch(New Utilities.Search.Item(strGuid, " = ", SubscriberGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
         ' Do the list
@@ -722,8 +722,8 @@ Public Class BillingAccount
 
         'Get subscriber guid from returned row
         If tbl.Rows.Count > 0 Then
-            If Not IsDBNull(tbl.Rows(0)(Schema.View.BillingAccountList.Fields.Subscriber_GUID.ToString)) Then
-                Dim ssguid As Guid = CType(tbl.Rows(0)(Schema.View.BillingAccountList.Fields.Subscriber_GUID.ToString), Guid)
+            If Not IsDBNull(tbl.Rows(0)(Schema.View.BillingAccountList.Fields.SubscriberGUID.ToString)) Then
+                Dim ssguid As Guid = CType(tbl.Rows(0)(Schema.View.BillingAccountList.Fields.SubscriberGUID.ToString), Guid)
                 ' Hashtable.Add throws if SubscriberGUID is already in the model state.
                 p_modelState.HashTable.Add("SubscriberGUID", ssguid)
             End If
@@ -735,7 +735,7 @@ Public Class BillingAccount
 
         Dim groupx As Utilities.Search.Group = New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         Dim strIsAssigned As String = Schema.View.BillingAccountList.Fields.IsAssigned.ToString
-        Dim strSCGuid As String = Schema.View.BillingAccountList.Fields.Subscriber_GUID.ToString
+        Dim strSCGuid As String = Schema.View.BillingAccountList.Fields.SubscriberGUID.ToString
         ' An account is available only when it is not assigned and has no subscriber.
         groupx.AddItemToSearch(New Utilities.Search.Item(strIsAssigned, "=", False, DbType.Boolean, "", Utilities.Search.SimpleSqlFunctionType.None))
         groupx.AddItemToSearch(New Utilities.Search.Item(strSCGuid, " IS ", DBNull.Value, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
@@ -750,25 +750,25 @@ Public Class BillingAccount
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
 
         'Check account number entry
-        If IsDatasetWithRows(ds) Then
+        If ADOMod.IsDatasetWithRows(ds) Then
             For Each row As DataRow In ds.Tables(0).Rows
                 ' "Automatic By Setting" in the account number marks a row whose number is
                 ' generated here. AccountType 1 draws from the official sequence; any other
                 ' value draws from the unofficial one.
-                If row(Schema.BillingAccount.Fields.AccountNumber.ToString).ToString = "Automatic By Setting" Then
-                    Dim OfficialAccount As Integer = IsItDBNull.GetInteger(row(Schema.BillingAccount.Fields.AccountType.ToString))
+                If row(Schema.BillingAccount.Fields.Account_Number.ToString).ToString = "Automatic By Setting" Then
+                    Dim OfficialAccount As Integer = IsItDBNull.GetInteger(row(Schema.BillingAccount.Fields.Account_Type.ToString))
                     Dim tmpAccountNumber As String
                     If OfficialAccount = 1 Then
                         tmpAccountNumber = Framework.AutoNumber.Data.StandardActions.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.BillingAccount_Official)
                     Else
                         tmpAccountNumber = Framework.AutoNumber.Data.StandardActions.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.BillingAccount_Unofficial)
                     End If
-                    row(Schema.BillingAccount.Fields.AccountNumber.ToString) = tmpAccountNumber
+                    row(Schema.BillingAccount.Fields.Account_Number.ToString) = tmpAccountNumber
                 End If
                 ' An empty or NULL created date is filled with the current local time before
                 ' the insert.
-                If row(Schema.BillingAccount.Fields.CreatedDate.ToString).ToString = String.Empty Then
-                    row(Schema.BillingAccount.Fields.CreatedDate.ToString) = Now
+                If row(Schema.BillingAccount.Fields.Created_Date.ToString).ToString = String.Empty Then
+                    row(Schema.BillingAccount.Fields.Created_Date.ToString) = Now
                 End If
             Next
         End If
@@ -815,7 +815,7 @@ Public Class BillingAccount
                 Dim item As Utilities.Search.Item = copyGroup.Items.Item(i)
                 ' The billed history and recurring account GUID filters each map to their own
                 ' field on the call record list view. The operator, value and type are kept.
-                If item.FieldName = bhSchema.Fn(Common.Schema.BilledHistory.Fields.BillingAccount_GUID, False) Then
+                If item.FieldName = bhSchema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID, False) Then
                     copyGroup.AddItemToSearch(New Utilities.Search.Item(BilledHistorySchema.Fn(Common.Schema.View.CallRecordList.Fields.EquipmentServiceBilledRecurringBilled_BillingAccount_GUID, False), item.SearchOperator, item.ParameterValue, item.ParameterDataType, "", Utilities.Search.SimpleSqlFunctionType.None))
                     copyGroup.Items.Remove(item)
                 ElseIf item.FieldName = eqrSchema.Fn(Common.Schema.EquipmentServiceBilledRecurring.Fields.BillingAccount_GUID, False) Then
@@ -883,7 +883,7 @@ Public Class BillingAccount
             Dim daoAdjCountCommandBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
             ' This branch is built after the billed history account field has been renamed, so
             ' it filters on the renamed field.
-            daoAdjCountCommandBuilder.AddRawSQLText(String.Format("select 3 as datatypeqty, count(*) as quantity, sum({0}), 7 as datatypechg from {1}", adjustmentSchema.Fn(Common.Schema.BillingAccountAdjustment.Fields.AdjustmentAmount, False), adjustmentSchema.TableName))
+            daoAdjCountCommandBuilder.AddRawSQLText(String.Format("select 3 as datatypeqty, count(*) as quantity, sum({0}), 7 as datatypechg from {1}", adjustmentSchema.Fn(Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Amount, False), adjustmentSchema.TableName))
             daoAdjCountCommandBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
 
             Dim dbAdjCountCom As DbCommand = daoAdjCountCommandBuilder.BuildDbCommand(True)
@@ -1039,7 +1039,7 @@ Public Class BillingAccount
             If dt.Rows.Count > 0 Then
                 Dim row As DataRow = dt.Rows(0)
 
-                Return row(Schema.BillingAccount.Fields.AccountType.ToString)
+                Return row(Schema.BillingAccount.Fields.Account_Type.ToString)
 
             End If
         End If
@@ -1060,7 +1060,7 @@ Public Class BillingAccount
 
         comBuilder.AddRawSQLText("SELECT COUNT(*) FROM " & subSchemaO.TableName)
 
-        comBuilder.AddRawSQLText(" WHERE " & subSchemaO.Fn(Schema.BillingAccountOrgAssoc.Fields.BillingAccount_GUID, False))
+        comBuilder.AddRawSQLText(" WHERE " & subSchemaO.Fn(Schema.BillingAccountOrgAssoc.Fields.BillingAccountGUID, False))
 
         comBuilder.AddRawSQLText(" = '" & orgGuid.ToString & "'")
 
@@ -1086,7 +1086,7 @@ Public Class BillingAccount
 
         comBuilder.AddRawSQLText("SELECT COUNT(*) FROM " & subSchemaO.TableName)
 
-        comBuilder.AddRawSQLText(" WHERE " & subSchemaO.Fn(Schema.BillingAccountSubscriberAssoc.Fields.BillingAccount_GUID, False))
+        comBuilder.AddRawSQLText(" WHERE " & subSchemaO.Fn(Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID, False))
 
         comBuilder.AddRawSQLText(" = '" & subGuid.ToString & "'")
 
@@ -1111,7 +1111,7 @@ Public Class BillingAccount
 
         comBuilder.AddRawSQLText("SELECT COUNT(*) FROM " & subSchemaO.TableName)
 
-        comBuilder.AddRawSQLText(" WHERE " & subSchemaO.Fn(Schema.BillingAccountSiteAssoc.Fields.BillingAccount_GUID, False))
+        comBuilder.AddRawSQLText(" WHERE " & subSchemaO.Fn(Schema.BillingAccountSiteAssoc.Fields.BillingAccountGUID, False))
 
         comBuilder.AddRawSQLText(" = '" & siteGuid.ToString & "'")
 

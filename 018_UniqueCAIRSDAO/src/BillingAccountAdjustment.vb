@@ -13,7 +13,7 @@ Public Class BillingAccountAdjustment
 		daoSettings.ParentGuidFieldName = Common.Schema.BillingAccountAdjustment.Fields.BillingAccountGuid.ToString
 		daoSettings.SourceSchema = New Common.Schema.BillingAccountAdjustment
 		' Newest adjustments come first.
-		daoSettings.PrimarySortField = Common.Schema.BillingAccountAdjustment.Fields.AdjustmentDate.ToString & " DESC"
+		daoSettings.PrimarySortField = Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Date.ToString & " DESC"
 		daoSettings.Displays.InsertUpdate = "BillingAccountAdjustment.InsertUpdate"
 		daoSettings.Displays.List = "BillingAccountAdjustment.List"
 		Return daoSettings
@@ -32,7 +32,7 @@ Public Class BillingAccountAdjustment
 	End Sub
 
 	Private Sub DoListForBill(ByVal p_modelState As Utilities.ModelState)
-		DoList(p_modelState, m_settings.Displays.List, Common.Schema.BillingAccountAdjustment.Fields.ResetReason.ToString, DoList_OrderByClause)
+		DoList(p_modelState, m_settings.Displays.List, Common.Schema.BillingAccountAdjustment.Fields.Note.ToString, DoList_OrderByClause)
 		' The list made by DoList is read back from the model state under "DataSet".
 		Dim returnDS As DataSet = p_modelState.HashTable("DataSet")
 		' With no dataset or no rows there is nothing to format, so the list is left as DoList
@@ -41,7 +41,7 @@ Public Class BillingAccountAdjustment
 		Dim schRecord As New Common.Schema.BillingAccountAdjustment
 		With returnDS.Tables(0)
 			' The adjustment amount column must be in the list for the money format to be applied.
-			Common.Display.Properties.ColumnDataFormat(.Columns(schRecord.Fn(schRecord.AdjustmentAmount, False))) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.CAIRSMoney
+			Common.Display.Properties.ColumnDataFormat(.Columns(schRecord.Fn(schRecord.AdjustmentAmount, False))) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.Currency
 		End With
 
 	End Sub

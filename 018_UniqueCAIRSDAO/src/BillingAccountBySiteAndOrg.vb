@@ -15,16 +15,16 @@ Public Class BillingAccountBySiteAndOrg
 	Private Function GetDropDownCommand(ByVal dao As DAOHelper, ByVal siteGuid As Guid, ByVal orgGuid As Guid) As System.Data.Common.DbCommand
 		Dim cb As New DAOHelper.DAOCommandBuilder(dao)
 		' The loaded table gets the columns ValueKEY and DataVALUE; keep these aliases.
-		cb.AddRawSQLText("SELECT " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.BillingAccountGuid.ToString & " AS ValueKEY")
-		cb.AddRawSQLText(", " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.Name.ToString & " AS DataVALUE FROM BillingAccountBySiteAndOrg WHERE " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.SiteGuid.ToString & " = ")
+		cb.AddRawSQLText("SELECT " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.GUID.ToString & " AS ValueKEY")
+		cb.AddRawSQLText(", " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.Account_Number.ToString & " AS DataVALUE FROM BillingAccountBySiteAndOrg WHERE " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.SiteGuid.ToString & " = ")
            ' The parameter follows the "= " text directly, so keep the text and parameter calls
            ' in this order.
            cb.AddSQLParameter(Common.Schema.View.BillingAccountBySiteAndOrg.Fields.SiteGuid.ToString, siteGuid, Data.DbType.Guid)
 		' Guid.Empty means no organization filter, so every billing account of the site is
 		' listed.
 		If orgGuid <> Guid.Empty Then
-			cb.AddRawSQLText(" AND " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.OrganizationGuid.ToString & " = ")
-               cb.AddSQLParameter(Common.Schema.View.BillingAccountBySiteAndOrg.Fields.OrganizationGuid.ToString, orgGuid, Data.DbType.Guid)
+			cb.AddRawSQLText(" AND " & Common.Schema.View.BillingAccountBySiteAndOrg.Fields.OrgGUID.ToString & " = ")
+               cb.AddSQLParameter(Common.Schema.View.BillingAccountBySiteAndOrg.Fields.OrgGUID.ToString, orgGuid, Data.DbType.Guid)
 		End If
 
 		Return cb.BuildDbCommand(True)

@@ -233,13 +233,13 @@ Public Class BillingAccountFunding
     If p_modelState.HashTable.Contains("Summary_GroupByField") Then
       groupFields = p_modelState.HashTable("Summary_GroupByField").ToString
     Else
-      groupFields = schListView.Fn(Schema.View.BillingAccountFundingList.Fields.PaidAccountNumber) & "," & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentDate)
+      groupFields = schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Account_Number) & "," & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentDate)
     End If
 
     'the select fields list
     Dim sFields As String = groupFields & "," & _
                             "COUNT(*) AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.SummaryCount.ToString & "," & _
-                            "SUM(" & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.NetPayment) & ") AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.NetPayment.ToString & "," & _
+                            "SUM(" & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Net_Payment) & ") AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.Net_Payment.ToString & "," & _
                             "SUM(" & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Interest) & ") AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.InterestPayment.ToString
 
     Dim sOrderByClause As String = String.Empty
@@ -252,7 +252,7 @@ Public Class BillingAccountFunding
     Dim ds As DataSet = displayBuilder.BuildDisplayDataByUserPrivileges( _
       "BillingAccountFunding.List.Summary", _
       m_UserPrivs, _
-      New Group(SearchOperator.searchAND), _
+      New Group(SearchOperator.[AND]), _
       sOrderByClause, _
       Nothing, _
       Nothing, _
@@ -274,9 +274,9 @@ Public Class BillingAccountFunding
     Dim atFunding As DataTable = dsFunding.Tables(0)
 
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentDate))) = DataFormat.DateOnly
-    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentType))) = DataFormat.[Integer]
+    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Payment_Type))) = DataFormat.[Integer]
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.AmountPaid))) = DataFormat.DecimalData
-    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.NetPayment))) = DataFormat.DecimalData
+    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Net_Payment))) = DataFormat.DecimalData
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.TotalPayment))) = DataFormat.DecimalData
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Interest))) = DataFormat.DecimalData
 
@@ -292,15 +292,15 @@ Public Class BillingAccountFunding
     Dim row As DataRow = dt.NewRow
     With row
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.TotalPayment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.TotalPayment))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.NetPayment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.NetPayment))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Interest)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Interest))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.InterestCalcGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.InterestCalcGUID))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentType)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentType))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.ServicePeriodStart)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.ServicePeriodStart))
       If (Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingGUID)))) Then
         .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingGUID))
@@ -312,7 +312,7 @@ Public Class BillingAccountFunding
         .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BracketSetupGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BracketSetupGUID))
       End If
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingName)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingName))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.CreatedByGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.CreatedByGUID))
     End With
     dt.Rows.Add(row)
@@ -341,11 +341,11 @@ Public Class BillingAccountFunding
     Dim schBilledHistory As New Schema.BilledHistory
     Dim schBillingAccount As New Schema.BillingAccount
 
-    cmdBuilder.AddRawSQLText("SELECT DISTINCT " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate, True))
+    cmdBuilder.AddRawSQLText("SELECT DISTINCT " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentType, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True))
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
@@ -356,7 +356,7 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" WHERE ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, True) & " > 0 ")
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True) & " > 0 ")
     cmdBuilder.AddRawSQLText(" AND ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, False), billedHistoryGuid, DbType.Guid, True)
 
@@ -422,11 +422,11 @@ Public Class BillingAccountFunding
     Dim schBilledHistory As New Schema.BilledHistory
     Dim schBillingAccount As New Schema.BillingAccount
 
-    cmdBuilder.AddRawSQLText("SELECT DISTINCT " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate, True))
+    cmdBuilder.AddRawSQLText("SELECT DISTINCT " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentType, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True))
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
@@ -437,7 +437,7 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" WHERE ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, True) & " > 0 ")
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True) & " > 0 ")
     cmdBuilder.AddRawSQLText(" AND ")
     cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodStart, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodStart, False), billFromDate, DbType.DateTime, True)
     cmdBuilder.AddRawSQLText(" AND ")
@@ -464,7 +464,7 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID, False))
     cmdBuilder.AddRawSQLText(" FROM ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.TableName)
-    cmdBuilder.AddRawSQLText(" ORDER BY " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate, False) & " DESC ")
+    cmdBuilder.AddRawSQLText(" ORDER BY " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, False) & " DESC ")
 
     Return cmdBuilder.BuildDbCommand
   End Function
@@ -493,15 +493,15 @@ Public Class BillingAccountFunding
     cmdBuilder.AddCommaToSQLText()
     cmdBuilder.AddRawSQLText(schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.[Description], True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.NetPayment, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True))
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN ")
     cmdBuilder.AddRawSQLText(schBillingAccountFundingType.TableName & " ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentType, True) & " = " & schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.BillingAccountFundingTypeGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID, True) & " = " & schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.BillingAccountFundingTypeGUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN ")
     cmdBuilder.AddRawSQLText(schBilledHistory.TableName & " ON ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, True))
@@ -510,9 +510,9 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" AND ")
     cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodYear, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodYear, False), year, DbType.String, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, True) & " > 0 ")
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True) & " > 0 ")
     cmdBuilder.AddRawSQLText(" ORDER BY ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.PaymentDate, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, True))
     cmdBuilder.AddCommaToSQLText()
     cmdBuilder.AddRawSQLText(schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.[Description], True))
 
@@ -638,7 +638,7 @@ Public Class BillingAccountFunding
     Dim schBilledHistory As New Schema.BilledHistory
 
     cmdBuilder.AddRawSQLText("SELECT SUM( ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.AmountPaid, False))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, False))
     cmdBuilder.AddRawSQLText(") AS AmountReceived")
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName)

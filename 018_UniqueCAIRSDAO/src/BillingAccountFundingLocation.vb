@@ -7,7 +7,7 @@ Imports System.Data.Common
 Public Class BillingAccountFundingLocation
     Inherits DAOBase
 
-    Private Const PRIMARY_SORT As CAIRS.Common.Schema.BillingAccountFundingLocation.Fields = Fields.Name
+    Private Const PRIMARY_SORT As CAIRS.Common.Schema.BillingAccountFundingLocation.Fields = Fields.Payment_or_Funding_Location
 
     Public Sub New()
         MyBase.New(Settings)

@@ -15,7 +15,7 @@ Public Class BillingAccountFundingMethod
     End Sub
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim theSettings As New DAOBase.DAOBaseHelper(New CAIRS.Common.Actions.BillingAccountFundingMethod, "Payment Method")
-        theSettings.PrimarySortField = Schema.BillingAccountFundingMethod.Fields.NAME.ToString
+        theSettings.PrimarySortField = Schema.BillingAccountFundingMethod.Fields.Payment_or_Funding_Method.ToString
         theSettings.SourceSchema = New Common.Schema.BillingAccountFundingMethod
         theSettings.Displays.InsertUpdate = "BillingAccountFundingMethod.InsertUpdate"
         theSettings.Displays.List = "BillingAccountFundingMethod.List"

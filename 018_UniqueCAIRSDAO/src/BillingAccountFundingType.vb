@@ -7,7 +7,7 @@ Imports System.Data.Common
 Public Class BillingAccountFundingType
     Inherits DAOBase
 
-    Private Const PRIMARY_SORT As CAIRS.Common.Schema.BillingAccountFundingType.Fields = Fields.Name
+    Private Const PRIMARY_SORT As CAIRS.Common.Schema.BillingAccountFundingType.Fields = Fields.Payment_or_Funding_Type
 
     Public Sub New()
         MyBase.New(Settings)

@@ -4,7 +4,6 @@ Imports Unique.CoreBase
 Imports Unique.Utilities
 Imports Unique.Remedy
 Imports Unique.CoreBase.ActionBase
-Imports Unique.CoreBase.ActionBase.IActionClass
 
 Public Class BillingAccountOrgAssoc
     Inherits DAOBase

@@ -10,7 +10,7 @@ Public Class BillingAccountSiteAssoc
 
     Private Shared Function GetSettings() As DAOBase.DAOBaseHelper
         Dim settings As New DAOBase.DAOBaseHelper(New Common.Actions.BillingAccountSiteAssoc, "Billing Account Site Association (Import)")
-        settings.SourceSchema = New Schema.BillingAccountSiteAssoc
+        settings.SourceSchema = New Common.Schema.BillingAccountSiteAssoc
         settings.Displays.InsertUpdate = "BillingAccountSiteAssoc.InsertUpdate"
         Return settings
     End Function

@@ -50,8 +50,8 @@ Public Class BillingCertifiedBills
 
     Private Sub Do_InsertBilledHistoryCertifyAssoc(ByVal modelState As ModelState)
         Dim asscCertBill As New BilledHistoryCertifyAssoc
-        Dim fldCertifyGUID As String = asscCertBill.Fn(BilledHistoryCertifyAssoc.Fields.BillingPeriodCertifyGUID)
-        Dim fldBilledGUID As String = asscCertBill.Fn(BilledHistoryCertifyAssoc.Fields.BillingPeriodRevGUID)
+        Dim fldCertifyGUID As String = asscCertBill.Fn(BilledHistoryCertifyAssoc.Fields.BillCertifyGUID)
+        Dim fldBilledGUID As String = asscCertBill.Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID)
         ' A missing key converts to Guid.Empty rather than throwing.
         Dim billingPeriodGUID As Guid = modelState.HashTable("BillingPeriodGUID")
         Dim certifyGUID As Guid = modelState.HashTable("BillCertifyGUID")
@@ -86,10 +86,10 @@ Public Class BillingCertifiedBills
     ''' "HowMany".
     ''' </summary>
     Private Sub Do_CertifyBillText(ByVal modelState As ModelState)
-        Dim schGlobalInfo As New BillingGlobalInfo
+        Dim schGlobalInfo As New Schema.BillingGlobalInfo
         Dim div As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(div)
-        cmdBuilder.AddRawSQLText(" SELECT " + schGlobalInfo.Fn(BillingGlobalInfo.Fields.CertifyBillsText) + " FROM " + schGlobalInfo.TableName)
+        cmdBuilder.AddRawSQLText(" SELECT " + schGlobalInfo.Fn(Schema.BillingGlobalInfo.Fields.CertifyBillsText) + " FROM " + schGlobalInfo.TableName)
         Dim cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
         Dim fldData As Object = div.DB.ExecuteScalar(cmd)
         Dim fldString As String = ""

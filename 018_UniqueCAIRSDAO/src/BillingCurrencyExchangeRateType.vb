@@ -67,9 +67,9 @@ Public Class BillingFiscalYear
         Dim colStart As DataColumn = dt.Columns(CAIRS.Common.Schema.BillingFiscalYear.Fields.Fiscal_Year_Start_Date.ToString())
         Dim colEnd As DataColumn = dt.Columns(CAIRS.Common.Schema.BillingFiscalYear.Fields.Fiscal_Year_End_Date.ToString())
 
-        Common.Display.Properties.ColumnDataFormat(colStart) = CoreBase.Binding.ADONet.Properties.DataFormat.DateShort
+        Common.Display.Properties.ColumnDataFormat(colStart) = CoreBase.Binding.ADONet.Properties.DataFormat.ShortDate
 
-        Common.Display.Properties.ColumnDataFormat(colEnd) = CoreBase.Binding.ADONet.Properties.DataFormat.DateShort
+        Common.Display.Properties.ColumnDataFormat(colEnd) = CoreBase.Binding.ADONet.Properties.DataFormat.ShortDate
     End Sub
 
     Protected Overrides Sub DoInsert(p_modelState As Utilities.ModelState)

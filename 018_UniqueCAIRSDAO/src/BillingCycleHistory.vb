@@ -92,8 +92,8 @@ Public Class BillingCycleHistory
 
             With schemaRef
                 row(.Fn(Fields.GUID)) = Guid.NewGuid
-                row(.Fn(Fields.AccountType)) = accountType
-                row(.Fn(Fields.StartType)) = Common.Schema.BillingCycleHistory.StartType.Manual
+                row(.Fn(Fields.Account_Type)) = accountType
+                row(.Fn(Fields.Start_Type)) = Common.Schema.BillingCycleHistory.StartType.Manual
                 row(.Fn(Fields.Status)) = Common.Schema.BillingCycleHistory.Status.Pending
                 row(.Fn(Fields.ProcessStartTime)) = processStartTime
             End With

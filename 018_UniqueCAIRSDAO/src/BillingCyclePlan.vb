@@ -39,7 +39,7 @@ Public Class BillingCyclePlan
         Dim dt As DataTable = BlCyPlDo.DoSelectWithoutDisplay( _
             schemaRef.TableName, _
             SearchItems, False, _
-            " ORDER BY " & schemaRef.Fn(Common.Schema.BillingCyclePlan.Fields.BillCycleDesc), _
+            " ORDER BY " & schemaRef.Fn(Common.Schema.BillingCyclePlan.Fields.Sequence), _
             0, "*", Nothing, False)
 
         Dim ds As New DataSet

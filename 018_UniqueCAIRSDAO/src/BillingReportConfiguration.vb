@@ -299,13 +299,13 @@ Public Class BillingReportConfiguration
 		With DAOManager.CreateCommandBuilder
 			.AddSelectClause()
 
-			.AddRawSQLText(table.Fn(table.Fields.ReportName))
+			.AddRawSQLText(table.Fn(table.Fields.Report_Name))
 
 			.AddFromClause()
 			.AddRawSQLText(table.TableName)
 
 			.AddWhereClause()
-			.AddSQLExpression(table.Fn(table.Fields.ReportName), "=", reportName, DbType.String)
+			.AddSQLExpression(table.Fn(table.Fields.Report_Name), "=", reportName, DbType.String)
 
 			Using cmd As System.Data.Common.DbCommand = .BuildDbCommand
 				Dim existingName As String = _

@@ -71,7 +71,7 @@ Public Class BillingReportTemplate
         Dim helper As New GenerateReportHelper(m_UserPrivs)
         ' The assignment action always builds the charge summary by extension, whatever the
         ' template selects.
-        helper.GenerateReport(p_modelState, Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByExtension)
+        helper.GenerateReport(p_modelState, DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByExtension)
     End Sub
 
 #Region "Tabular Data Classes"
@@ -3257,7 +3257,7 @@ Public Class BillingReportTemplate
 
         End Function
 
-        Friend Sub GenerateReport(p_modelState As ModelState, forceReportLevel As Nullable(Of Schema.BillingReportTemplate.ReportSelection))
+        Friend Sub GenerateReport(p_modelState As ModelState, forceReportLevel As Nullable(Of DTO.Table.BillingReportTemplate.ReportSelection))
             Me.ReportModelState = p_modelState
             Me.ReportHelper = Me.GetReportHelper(p_modelState)
 
@@ -3275,31 +3275,31 @@ Public Class BillingReportTemplate
         Private Function GetReportBase() As ReportBase
 
             Select Case m_reportHelper.ReportSelection
-                Case Schema.BillingReportTemplate.ReportSelection.MainChargeSummary
+                Case DTO.Table.BillingReportTemplate.ReportSelection.MainChargeSummary
                     Return New ReportMainChargeSummary(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByExtension
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByExtension
                     Return New ReportDetailChargeSummaryByExtension(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.MainRevenue
+                Case DTO.Table.BillingReportTemplate.ReportSelection.MainRevenue
                     Return New ReportMainRevenue(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByOrganization
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByOrganization
                     Return New ReportDetailChargeSummaryByOrganization(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByOrgAndExtension
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByOrgAndExtension
                     Return New ReportDetailChargeSummaryByOrgAndExtension(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeByAccountsTopOrganization
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeByAccountsTopOrganization
                     Return New ReportDetailChargeSummaryByAccountsTopOrganization(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrganizationAndAccount
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrganizationAndAccount
                     Return New ReportDetailChargeSummaryByRollupOrganizationAndAccount(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrganization
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrganization
                     Return New ReportDetailChargeSummaryByRollupOrganization(Me)
 
-                Case Schema.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrgAndExtension
+                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrgAndExtension
                     Return New ReportDetailChargeSummaryByRollupOrgAndExtension(Me)
                 ' An unknown selection throws, and the message names the selection.
                 Case Else

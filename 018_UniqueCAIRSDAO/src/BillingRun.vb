@@ -610,7 +610,7 @@ Public Class BillingRun
         Dim list As New CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallChargesByRun
 
         'define search
-        Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' Every dimension of the aggregate is matched. A null dimension becomes IS NULL through
         ' the Guid? overload, so an aggregate with no site lists only rows with no site, not rows
         ' for every site.
@@ -630,7 +630,7 @@ Public Class BillingRun
         Dim list As New CAIRS.Common.Display.Keys.BillingRun.DisplayListInvoiceDiscrepanciesByRun
 
         'define search
-        Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' Discrepancy rows are matched on run and vendor only.
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.BillingPeriodRunGUID), args.Aggregate.BillingRunGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.VendorGUID), args.Aggregate.VendorGUID))
@@ -649,7 +649,7 @@ Public Class BillingRun
         Dim list As New CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallsByRun
 
         'define search
-        Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.BillingPeriodRunGUID), args.Aggregate.BillingRunGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.BillingAccountGUID), args.Aggregate.BillingAccountGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.OrganizationGUID), args.Aggregate.OrganizationGUID))
@@ -704,7 +704,7 @@ Public Class BillingRun
         Dim param As New Utilities.ModelState(p_modelState.ActionKey)
         If Not String.IsNullOrEmpty(search) Then param.HashTable("SearchController_SearchText") = search
         Dim parentGuid As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
-        Dim searchG As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim searchG As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         searchG.Items.Add(New Utilities.Search.Item(displayItem.ParentGUIDFieldName, "=", parentGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         Dim searchDetail As Utilities.Search.Group = CType(p_modelState.HashTable("SearchController_SearchGroup"), Utilities.Search.Group)
         If Not searchDetail Is Nothing Then searchG.Groups.Add(searchDetail)
@@ -910,7 +910,7 @@ Public Class BillingRun
     ''' by extension and charges by item number or name; the other five group columns are shared.
     ''' </summary>
     Private Sub AddImportedCallsSearchSummary(ByVal p_modelState As Utilities.ModelState, ByVal fnBillingActionType As String, ByVal isImportedCalls As Boolean)
-        Dim searchG As New Utilities.Search.Group(Utilities.Search.SearchOperator.OR_)
+        Dim searchG As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
         searchG.Items.Add(New Unique.Utilities.Search.Item(fnBillingActionType, "=", CByte(2), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
         searchG.Items.Add(New Unique.Utilities.Search.Item(fnBillingActionType, "=", CByte(3), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
 
@@ -938,7 +938,7 @@ Public Class BillingRun
     ''' </summary>
     Private Sub AddImportedCallsSearch(ByVal p_modelState As Utilities.ModelState,
             ByVal showOption As Unique.DTO.Table.BillingPeriodAggregate.BillingActionType, ByVal fnBillingActionType As String)
-        Dim searchG As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim searchG As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         searchG.Items.Add(New Utilities.Search.Item(fnBillingActionType, "=", CType(showOption, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
         Dim searchDetail As Utilities.Search.Group = CType(p_modelState.HashTable("SearchController_SearchGroup"), Utilities.Search.Group)
         If Not searchDetail Is Nothing Then searchG.AddGroupToSearch(searchDetail)

@@ -31,7 +31,7 @@ Public Class BillingRunAdjustRate
         Dim billingRun As DTO.Table.BillingPeriodRun.DTOBasic = DAOMan.ExecutionManager.ForceLoadByGUID(Of DTO.Table.BillingPeriodRun.DTOBasic)(runGuid)
         ' A missing or unparsable date falls back to the current date and time, so the run
         ' always ends up with an effective date.
-        billingRun.EffectiveDateForExchangeRate = Utilities.ConvHelper.TryDate(p_modelState.HashTable(BillingPeriodRun.Fields.EffectiveDateForExchangeRate.ToString), Date.Now)
+        billingRun.EffectiveDateForExchangeRate = Utilities.ConvHelper.TryDate(p_modelState.HashTable(BillingPeriodRun.Fields.Effective_Date_For_Exchange_Rate.ToString), Date.Now)
         'reset exchange rate in case they do it again
         billingRun.ExchangeRateAppliedDate = Nothing
         DAOMan.ExecutionManager.Update(Of DTO.Table.BillingPeriodRun.DTOBasic)(billingRun)

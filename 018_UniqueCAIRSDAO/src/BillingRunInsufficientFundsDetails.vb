@@ -12,7 +12,7 @@ Public Class BillingRunInsufficientFundsDetails
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New Common.Actions.BillingRunInsufficientFundsDetails(), "BillingRunInsufficientFundsDetails")
-        helper.PrimarySortField = Common.Schema.View.BillingRunInsufficientFundsDetails.Fields.BillingPeriodEndDate.ToString()
+        helper.PrimarySortField = Common.Schema.View.BillingRunInsufficientFundsDetails.Fields.Billing_End_Date.ToString()
         helper.SourceSchema = New Common.Schema.View.BillingRunInsufficientFundsDetails()
         helper.Displays.InsertUpdate = "BillingRunInsufficientFundsDetails.InsertUpdate"
         helper.Displays.ListClass = New Common.Display.Keys.BillingRunInsufficientFundsDetails.DisplayList()

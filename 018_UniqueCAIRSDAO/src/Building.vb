@@ -29,7 +29,7 @@ Public Class Building
         Dim dbh As New Unique.CoreBase.DAOBase.DAOBaseHelper(New Actions.Building(), "Building")
 
         ' Lists sort by building name unless an action passes its own ORDER BY.
-        dbh.PrimarySortField = Schema.Building.Fields.Name.ToString
+        dbh.PrimarySortField = Schema.Building.Fields.Building_Name.ToString
         dbh.SourceSchema = New Schema.Building
         dbh.Displays.InsertUpdate = Display.Building.InsertUpdate
         dbh.Displays.List = Display.Building.List
@@ -111,8 +111,8 @@ Public Class Building
         Dim dataFieldName As String = String.Empty
 
 
-        If p_modelState.HashTable.Contains(b.Fn(Schema.Building.Fields.MainSiteGuid)) Then
-            siteGuid = CType(p_modelState.HashTable.Item(b.Fn(Schema.Building.Fields.MainSiteGuid)), Guid)
+        If p_modelState.HashTable.Contains(b.Fn(Schema.Building.Fields.SiteGUID)) Then
+            siteGuid = CType(p_modelState.HashTable.Item(b.Fn(Schema.Building.Fields.SiteGUID)), Guid)
         Else
             ' Without a site GUID the WHERE clause would have no value, so the call fails instead
             ' of listing every building.
@@ -136,19 +136,19 @@ Public Class Building
             ' building schema's column names.
             .AddRawSQLText(DropDowns.ValueFieldName)
             .AddCommaToSQLText()
-            .AddRawSQLText(b.Fn(Schema.Building.Fields.Name, True))
+            .AddRawSQLText(b.Fn(Schema.Building.Fields.Building_Name, True))
             .AddRawSQLText(" AS ")
             .AddRawSQLText(DropDowns.DataFieldName)
             .AddRawSQLText(" FROM ")
             ' building inner join site
             .AddRawSQLText(ADOMod.SQLInnerJoin _
                            (b.TableName _
-                           , b.Fn(Schema.Building.Fields.MainSiteGuid) _
+                           , b.Fn(Schema.Building.Fields.SiteGUID) _
                            , s.TableName _
                            , s.Fn(Schema.Site.Fields.GUID)))
             .AddRawSQLText(" WHERE ")
             ' The site GUID is sent as a typed parameter, not pasted into the SQL text.
-            .AddSQLExpression(b.Fn(Schema.Building.Fields.MainSiteGuid, True), "=", siteGuid, DbType.Guid)
+            .AddSQLExpression(b.Fn(Schema.Building.Fields.SiteGUID, True), "=", siteGuid, DbType.Guid)
 
             adpt.SelectCommand = .BuildDbCommand
         End With
@@ -172,7 +172,7 @@ Public Class Building
                                                      Nothing, _
                                                       " ORDER BY " & _
                                                       Schema.View.BuildingTerminalFrameList.AdditionalFields.BuildingAddr.ToString & "," & _
-                                                      Schema.Building.Fields.Name.ToString)
+                                                      Schema.Building.Fields.Building_Name.ToString)
     End Sub
 
     Private Sub Do_ListByConnectionPathRange(ByVal p_modelState As ModelState)

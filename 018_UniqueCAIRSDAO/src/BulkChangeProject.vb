@@ -51,8 +51,8 @@ Public Class BulkChangeProject
     Dim dr = ds.Tables(0).Rows(0)
     ' CInt followed by an enum cast does no range check, so a stored integer with no matching
     ' member still passes through as an enum value.
-    Dim opType As Framework.BulkChange.Definition.OperationType = CType(CInt(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.OperationType, False))), Framework.BulkChange.Definition.OperationType)
-    Dim targetType As Framework.BulkChange.Definition.BulkChangeTargetType = CType(CInt(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.TargetType, False))), Framework.BulkChange.Definition.BulkChangeTargetType)
+    Dim opType As Framework.BulkChange.Definition.OperationType = CType(CInt(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.Operation, False))), Framework.BulkChange.Definition.OperationType)
+    Dim targetType As Framework.BulkChange.Definition.BulkChangeTargetType = CType(CInt(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.Target, False))), Framework.BulkChange.Definition.BulkChangeTargetType)
     ' The project's customized field data is stored as JSON text and must deserialize to
     ' BulkChangeProperties.
     Dim bulkProperties As Framework.BulkChange.Model.BulkChangeProperties = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Framework.BulkChange.Model.BulkChangeProperties)(Utilities.StringManip.ObjectToCStr(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.ProjectFieldCustomizedData, False))))

@@ -65,11 +65,11 @@ Public Class BulkImportProject
         helper.BilledAssignmentAssocSchema = New CAIRS.Common.Schema.BilledAssignmentBulkImportProjectAssoc()
         ' The project name serves as both the billed assignment primary name and the component
         ' name, using the field name without the table qualifier (False).
-        helper.BilledAssignmentPrimaryNameField = schema.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.ProjectName, False)
+        helper.BilledAssignmentPrimaryNameField = schema.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.Import_Project_Identifier, False)
 
         helper.Displays.InsertUpdate = "BulkImportProject.InsertUpdate"
         helper.Displays.ListClass = New Display.Keys.BulkImportProject.DisplayList
-        helper.ComponentName = schema.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.ProjectName, False)
+        helper.ComponentName = schema.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.Import_Project_Identifier, False)
 
         Return helper
 
@@ -101,7 +101,7 @@ Public Class BulkImportProject
             $"SELECT TOP (1) 
                 {schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.BulkImportProjectGUID, True)}, 
                 {schema.SetSpecificDefault.Fn(CAIRS.Common.Schema.BulkImportProjectStandardSetDefault.Fields.StandardSetTemplateGUID, True)}, 
-                {schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.ProjectName, True)}")
+                {schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.Import_Project_Identifier, True)}")
 
         ' A left outer join still returns the project when it has no standard set default. In
         ' that case the template GUID column is null.

@@ -150,19 +150,19 @@ Public Class BulkImportRecord
         Dim l_DTO As Unique.DTO.Table.BulkImportProject.DTOBasic = ResolveImportProject(p_modelState)
 
         ' Same import-type dispatch as DoList. Both must cover the same ImportType values.
-        Select Case CType(l_DTO.ImportType, BulkImportProject.ImportType)
+        Select Case CType(l_DTO.ImportType, DTO.Table.BulkImportProject.ImportType)
 
-            Case BulkImportProject.ImportType.NotSelected
+            Case DTO.Table.BulkImportProject.ImportType.NotSelected
                 Throw New InformationMessageException("Please select an import type.")
 
-            Case BulkImportProject.ImportType.CellPhone : DoSelect_CellPhone(p_modelState, l_DTO)
-            Case BulkImportProject.ImportType.Circuit : DoSelect_Circuit(p_modelState, l_DTO)
-            Case BulkImportProject.ImportType.Hardware : DoSelect_Hardware(p_modelState, l_DTO)
-            Case BulkImportProject.ImportType.StandardDirectory : DoSelect_StandardDirectory(p_modelState, l_DTO)
-            Case BulkImportProject.ImportType.StandardSet : DoSelect_StandardSetImport(p_modelState, l_DTO)
-            Case BulkImportProject.ImportType.WorkOrder : DoSelect_WorkOrder(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.CellPhone : DoSelect_CellPhone(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.Circuit : DoSelect_Circuit(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.Hardware : DoSelect_Hardware(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.StandardDirectory : DoSelect_StandardDirectory(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.StandardSet : DoSelect_StandardSetImport(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.WorkOrder : DoSelect_WorkOrder(p_modelState, l_DTO)
 
-            Case Else : Throw New EnumNotImplementedException(CType(l_DTO.ImportType, BulkImportProject.ImportType).ToString)
+            Case Else : Throw New EnumNotImplementedException(CType(l_DTO.ImportType, DTO.Table.BulkImportProject.ImportType).ToString)
         End Select
     End Sub
 
@@ -353,18 +353,18 @@ Public Class BulkImportRecord
 
         ' A new ImportType value needs a case here and in DoSelect. Otherwise both throw
         ' EnumNotImplementedException, while NotSelected gives the user a plain message instead.
-        Select Case CType(l_projectDTO.ImportType, BulkImportProject.ImportType)
+        Select Case CType(l_projectDTO.ImportType, DTO.Table.BulkImportProject.ImportType)
 
-            Case BulkImportProject.ImportType.NotSelected : Throw New InformationMessageException("Please select an import type.")
+            Case DTO.Table.BulkImportProject.ImportType.NotSelected : Throw New InformationMessageException("Please select an import type.")
 
-            Case BulkImportProject.ImportType.CellPhone : DoList_CellPhone(p_modelState, l_projectDTO)
-            Case BulkImportProject.ImportType.Circuit : DoList_Circuit(p_modelState, l_projectDTO)
-            Case BulkImportProject.ImportType.Hardware : DoList_Hardware(p_modelState, l_projectDTO)
-            Case BulkImportProject.ImportType.StandardDirectory : DoList_StandardDirectory(p_modelState, l_projectDTO)
-            Case BulkImportProject.ImportType.StandardSet : DoList_StandardSetImport(p_modelState, l_projectDTO)
-            Case BulkImportProject.ImportType.WorkOrder : DoList_WorkOrder(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.CellPhone : DoList_CellPhone(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.Circuit : DoList_Circuit(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.Hardware : DoList_Hardware(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.StandardDirectory : DoList_StandardDirectory(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.StandardSet : DoList_StandardSetImport(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.WorkOrder : DoList_WorkOrder(p_modelState, l_projectDTO)
 
-            Case Else : Throw New EnumNotImplementedException(CType(l_projectDTO.ImportType, BulkImportProject.ImportType).ToString)
+            Case Else : Throw New EnumNotImplementedException(CType(l_projectDTO.ImportType, DTO.Table.BulkImportProject.ImportType).ToString)
         End Select
 
         ' The base listing runs only after the per-type branch has set

@@ -17,6 +17,7 @@ Imports System.Data
 Imports System.Data.Common
 Imports System.Linq
 Imports Unique.Framework.Core
+Imports Unique.DTO
 
 Public Class WorkCenter
     Inherits DAOBase
@@ -190,7 +191,7 @@ Public Class WorkCenter
     Private Class DTOUserList
         Implements IDTOBase, IDTOUserReference
 
-        Public Property GUID As Guid Implements IDTOBase.GUID
+        Public Property GUID As Guid Implements IDTOUserReference.GUID
         Public Property FirstName As String Implements IDTOUserReference.FirstName
         Public Property LastName As String Implements IDTOUserReference.LastName
         Public Property UserName As String Implements IDTOUserReference.UserName
@@ -200,7 +201,7 @@ Public Class WorkCenter
     Private Class DTOCertList
         Implements IDTOBase, IDTOUserReference
 
-        Public Property GUID As Guid Implements IDTOBase.GUID
+        Public Property GUID As Guid Implements IDTOUserReference.GUID
         Public Property FirstName As String Implements IDTOUserReference.FirstName
         Public Property LastName As String Implements IDTOUserReference.LastName
         Public Property UserName As String Implements IDTOUserReference.UserName

@@ -63,18 +63,18 @@ Public Class CESMonitor
         Dim machineName As String = GetMachineName()
         Dim criteria As New Utilities.Search.Item(monitorSchema.Fn(Schema.CESMonitor.Fields.MachineName), "=", machineName, DbType.String)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(monitorSchema.TableName, criteria)
-        Dim lastModified As Date = CDate(p_modelState.HashTable(monitorSchema.Fn(Schema.CESMonitor.Fields.LastLivingSignal)))
+        Dim lastModified As Date = CDate(p_modelState.HashTable(monitorSchema.Fn(Schema.CESMonitor.Fields.Last_Check_In_Date)))
 
         Dim dr As DataRow
         If Utilities.ADOMod.IsDataTableWithRows(dt) = False Then
             dr = dt.NewRow
             dr(monitorSchema.Fn(Schema.CESMonitor.Fields.GUID)) = Guid.NewGuid
-            dr(monitorSchema.Fn(Schema.CESMonitor.Fields.LastLivingSignal)) = lastModified
+            dr(monitorSchema.Fn(Schema.CESMonitor.Fields.Last_Check_In_Date)) = lastModified
             dr(monitorSchema.Fn(Schema.CESMonitor.Fields.MachineName)) = machineName
             dt.Rows.Add(dr)
         Else
             dr = dt.Rows(0)
-            dr(monitorSchema.Fn(Schema.CESMonitor.Fields.LastLivingSignal)) = lastModified
+            dr(monitorSchema.Fn(Schema.CESMonitor.Fields.Last_Check_In_Date)) = lastModified
         End If
         ' The IP list and version are refreshed on both paths, so the row always reflects the
         ' build that sent the signal.

@@ -109,7 +109,7 @@ Public Class CESRepairs
             ' retried.
             Select Case (repair.RepairType)
                 Case DTO.Table.CESRepairQueue.RepairType.CreateMissingChargeOriginalGUID
-                    log.UpdateMessage("Performing " & CType(repair.RepairType, DTO.Table.CESRepairQueue.RepairType).ToString & " repair.", DTO.Table.ServiceManagerLogging.NotificationLevel.Info, updateCurrent:=True)
+                    log.UpdateMessage("Performing " & CType(repair.RepairType, DTO.Table.CESRepairQueue.RepairType).ToString & " repair.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard, updateCurrent:=True)
                     Using command As New Unique.Framework.Billing.Dynamic.Execution.ImportedCallCharges.RelinkToOriginalChargeRecord(log)
 
                         command.CreateMissingOriginalChargeGUID(repair.ActionsBeforeRepair)
@@ -117,11 +117,11 @@ Public Class CESRepairs
                     End Using
 
                 Case DTO.Table.CESRepairQueue.RepairType.ConvertImportedCallToImportChargeAndTransfer
-                    log.UpdateMessage("Performing " & CType(repair.RepairType, DTO.Table.CESRepairQueue.RepairType).ToString & " repair.", DTO.Table.ServiceManagerLogging.NotificationLevel.Info, updateCurrent:=True)
+                    log.UpdateMessage("Performing " & CType(repair.RepairType, DTO.Table.CESRepairQueue.RepairType).ToString & " repair.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard, updateCurrent:=True)
                     Unique.Framework.Billing.Dynamic.Execution.ImportedCall.ConvertImportCallsToImportChargeAndTransfer.Convert(log)
 
                 Case Else
-                    log.UpdateMessage(CType(repair.RepairType, DTO.Table.CESRepairQueue.RepairType).ToString() & " repair not handled.", DTO.Table.ServiceManagerLogging.NotificationLevel.Info, updateCurrent:=True)
+                    log.UpdateMessage(CType(repair.RepairType, DTO.Table.CESRepairQueue.RepairType).ToString() & " repair not handled.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard, updateCurrent:=True)
             End Select
             ' Removal happens only after the repair returns. If a repair throws, the loop stops,
             ' and that request and the ones after it stay queued.

@@ -25,21 +25,21 @@ Friend Class CESSwitchSyncHelper
   Private Sub SyncAllReadyToCompare(p_modelState As Utilities.ModelState, userPrivs As Common.Privileges, ByVal processHelper As Common.Helpers.DAOCore.Log.ServiceLogHelper)
     Dim hasError = False
     Try
-      processHelper.UpdateMessage("Checking for DataSync work", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+      processHelper.UpdateMessage("Checking for DataSync work", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
       ' Listing has side effects: the status checks write new statuses such as Failed,
       ' CancelledByUser or RequestComplete to logs before any sync runs.
       Dim syncsToCheck = ListSwitchSyncLogReadyForCompare(processHelper)
       If (syncsToCheck.Any = False) Then
-        processHelper.UpdateMessage("No DataSync found ready for comparison", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+        processHelper.UpdateMessage("No DataSync found ready for comparison", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
         Exit Sub
       End If
-      processHelper.UpdateMessage("Found DataSync work, processing", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+      processHelper.UpdateMessage("Found DataSync work, processing", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
       For Each syncToCheck In syncsToCheck
         Dim success = PerformSync(syncToCheck, p_modelState, userPrivs, processHelper)
         hasError = hasError OrElse (Not success)
       Next
-      processHelper.UpdateMessage("DataSync work completed processing", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+      processHelper.UpdateMessage("DataSync work completed processing", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
     Catch ex As Exception
       Throw New ApplicationException("The sync process has failed.", ex)
     End Try
@@ -67,8 +67,8 @@ Friend Class CESSwitchSyncHelper
   ''' </summary>
   Private Function VerifyShouldExecute(dtoLog As DTO.Table.SwitchSyncLog.DTOBasic, ByVal processHelper As Common.Helpers.DAOCore.Log.ServiceLogHelper) As Boolean
     If dtoLog.SyncStatus Is Nothing Then
-      processHelper.UpdateMessage("Sync status cannot be null.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.Error)
-      UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Failed, True)
+      processHelper.UpdateMessage("Sync status cannot be null.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.None)
+      UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_Failed, True)
       Return False
     End If
 
@@ -101,22 +101,22 @@ Friend Class CESSwitchSyncHelper
   Private Shared Function UpdateLogAndShouldContinue(ByVal dtoLog As DTO.Table.SwitchSyncLog.DTOBasic, processHelper As Common.Helpers.DAOCore.Log.ServiceLogHelper) As Boolean
     'Check here if requested to cancel.
     If CType(dtoLog.SyncStatus, DTO.Table.SwitchSyncLog.SwitchSyncStatus) = DTO.Table.SwitchSyncLog.SwitchSyncStatus.Cancelled Then
-      processHelper.UpdateMessage("Sync cancelled by user request.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+      processHelper.UpdateMessage("Sync cancelled by user request.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
       UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.CancelledByUser, True)
       Return False
     End If
 
     If dtoLog.RequestID Is Nothing Then
-      processHelper.UpdateMessage("Record does not have a related switch request.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.Error)
-      UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Failed, True)
+      processHelper.UpdateMessage("Record does not have a related switch request.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.None)
+      UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_Failed, True)
       Return False
     End If
 
     Dim req = LoadRelatedRequest(CType(dtoLog.RequestID, Guid))
 
     If req Is Nothing Then
-      processHelper.UpdateMessage("Related switch request is missing.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.Error)
-      UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Failed, True)
+      processHelper.UpdateMessage("Related switch request is missing.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.None)
+      UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_Failed, True)
       Return False
     End If
 
@@ -222,8 +222,8 @@ Friend Class CESSwitchSyncHelper
 
     ' The time covers both the prefix lookup and the sync, and is logged at Verbose level only.
     switchStopwatch.Stop()
-    processHelper.UpdateMessage("Total Time Span: " & switchStopwatch.Elapsed.ToString, DTO.Table.ServiceManagerLogging.NotificationLevel.Verbose)
-    processHelper.UpdateMessage("Total Milliseconds: " & switchStopwatch.ElapsedMilliseconds.ToString, DTO.Table.ServiceManagerLogging.NotificationLevel.Verbose)
+    processHelper.UpdateMessage("Total Time Span: " & switchStopwatch.Elapsed.ToString, DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
+    processHelper.UpdateMessage("Total Milliseconds: " & switchStopwatch.ElapsedMilliseconds.ToString, DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
     Return True
   End Function
 

@@ -94,7 +94,7 @@ Public Class ProducerConsumerChangeLog
       ' AddedDate uses the application server's clock, while cleanup compares it with the
       ' index's own last-modified time.
       rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.AddedDate)) = Date.Now
-      rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.IsDeletedRecord)) = entry.IsDeletedRecord
+      rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.Is_Deleted_Record)) = entry.IsDeletedRecord
       tbl.Rows.Add(rowData)
 
       If Not isPerformDelete AndAlso entry.IsDeletedRecord Then

@@ -56,7 +56,7 @@ Public Class CallAggregatorList
         Dim sh As New Schema.View.CallAggregateList
 
         'Retrieving the variable names of the Columns that we are going to sort, join and whare on
-        Dim fieldCallType As String = cr.Fn(CallRecord.Fields.CallTypeRef)
+        Dim fieldCallType As String = cr.Fn(Schema.CallRecord.Fields.CallTypeRef)
         Dim fieldTotalCalls As String = "[Total Calls]"
         Dim fieldTotalDuration As String = "[Total Duration]"
         Dim fieldTotalCost As String = "[Total Cost]"

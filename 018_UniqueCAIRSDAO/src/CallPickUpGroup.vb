@@ -17,7 +17,7 @@ Public Class CallPickUpGroup
         Dim _settings As DAOBaseHelper
 
         _settings = New DAOBaseHelper(New Common.Actions.CallPickUpGroup, GetType(CallPickUpGroup).Name)
-        _settings.PrimarySortField = Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.Name.ToString
+        _settings.PrimarySortField = Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString
 
         _settings.SourceSchema = New Unique.CAIRS.Common.Schema.CallPickUpGroup
         _settings.Displays.InsertUpdate = "CallPickUpGroup.InsertUpdate"
@@ -119,8 +119,8 @@ Public Class CallPickUpGroup
         ' The new name is bound as a parameter, and only the row with the matching GUID is
         ' updated.
         cmSB.AddRawSQLText((String.Concat("UPDATE ", schema.TableName, " SET ")))
-        cmSB.AddRawSQLText(String.Concat(Common.Schema.CallPickUpGroup.Fields.Name.ToString, "="))
-        cmSB.AddSQLParameter(Common.Schema.CallPickUpGroup.Fields.Name.ToString, callPickUpGroupName, DbType.String)
+        cmSB.AddRawSQLText(String.Concat(Common.Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString, "="))
+        cmSB.AddSQLParameter(Common.Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString, callPickUpGroupName, DbType.String)
         cmSB.AddRawSQLText(" WHERE ")
         cmSB.AddSQLExpression("GUID", "=", callPickUpGroupGUID, DbType.Guid)
 
@@ -148,9 +148,9 @@ Public Class CallPickUpGroup
         Dim doh As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmb As New DAOHelper.DAOCommandBuilder(doh)
         cmb.AddRawSQLText(String.Concat("SELECT GUID FROM ", Common.Schema.CallPickUpGroup.TblName, " WHERE "))
-        cmb.AddSQLExpression(Common.Schema.CallPickUpGroup.Fields.LocationGuid.ToString, "=", switchGuid, DbType.Guid)
+        cmb.AddSQLExpression(Common.Schema.CallPickUpGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
         cmb.AddRawSQLText(" AND ")
-        cmb.AddSQLExpression(Common.Schema.CallPickUpGroup.Fields.Name.ToString, "=", intName, DbType.String)
+        cmb.AddSQLExpression(Common.Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString, "=", intName, DbType.String)
         Dim obj As Object = doh.DB.ExecuteScalar(cmb.BuildDbCommand(True))
         If obj IsNot DBNull.Value Then
             Return CType(obj, Guid)
@@ -185,9 +185,9 @@ Public Class CallPickUpGroup
     ''' </summary>
     Friend Shared Function ListCPUGroupBySwitch(switchGuid As Guid, daoHelper As DAOHelper) As Hashtable
         Dim cmb As New DAOHelper.DAOCommandBuilder(daoHelper)
-        cmb.AddRawSQLText(String.Concat("SELECT ", Common.Schema.CallPickUpGroup.Fields.GetGuid.ToString, ",", Common.Schema.CallPickUpGroup.Fields.Name.ToString, " FROM "))
+        cmb.AddRawSQLText(String.Concat("SELECT ", Common.Schema.CallPickUpGroup.Fields.GUID.ToString, ",", Common.Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString, " FROM "))
         cmb.AddRawSQLText(String.Concat(Common.Schema.CallPickUpGroup.TblName, " WHERE "))
-        cmb.AddSQLExpression(Common.Schema.CallPickUpGroup.Fields.LocationGuid.ToString, "=", switchGuid, DbType.Guid)
+        cmb.AddSQLExpression(Common.Schema.CallPickUpGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
         ' Using closes the reader even when Add throws partway through.
         Using dr As IDataReader = daoHelper.DB.ExecuteReader(cmb.BuildDbCommand(True))
             Dim cpuHt As New Hashtable

@@ -62,7 +62,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 	''' </summary>
 	Private Sub DoSelectByButton(ByVal modState As ModelState)
 		Dim dsConfig As DataSet = CType(modState.HashTable.Item("DataSet"), DataSet)
-		Dim setButtonSearchGroup As New Search.Group(Search.SearchOperator.Is)
+		Dim setButtonSearchGroup As New Search.Group(Search.SearchOperator.[AND])
 		For Each ryButtonRow As DataRow In dsConfig.Tables("SetButton").Rows
 			setButtonSearchGroup.AddItemToSearch(New Search.Item(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString, "=", ryButtonRow.Item(Schema.SetButton.Fields.SetID.ToString), DbType.Guid, ""))
 		Next
@@ -185,7 +185,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 		Me.m_UserPrivs = p_userPrivs
 
 		' Get all the data table of all records in CAIRS, and in Switch
-		Dim syncTable As DataTable = Me.SwitchSync.GetRecordsToSync(recordguid, "CallPickUpGroupDataSync", "GUID", Schema.SwitchSyncProject.RecordsToSync.UnSynced)
+		Dim syncTable As DataTable = Me.SwitchSync.GetRecordsToSync(recordguid, "CallPickUpGroupDataSync", "GUID", DTO.Table.SwitchSyncProject.RecordsToSync.UnSynced)
 		Dim switchGuid As Guid = CType(p_modelState.HashTable("SwitchGUID"), Guid)
 
 		Dim doAutoUpdate As Boolean

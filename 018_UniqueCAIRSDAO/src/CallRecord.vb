@@ -11,7 +11,7 @@ Imports System.Data.OracleClient
 Public Class CallRecord
     Implements IDAOHandler
     Private m_CallRecordPrivs As Privileges
-    Private m_ModelState As ModelState
+    Private m_ModelState As Utilities.ModelState
     Private m_BeginTime As DateTime
     Private m_EndTime As DateTime
     Private m_ErrorMessage As String = ""

@@ -77,11 +77,11 @@ Public Class CallRecordArchiveList
         Dim fromDate As String = CStr(modelState.HashTable("FromDate"))
         Dim toDate As String = CStr(modelState.HashTable("ToDate"))
         Dim callTypeArray As ArrayList = CType(modelState.HashTable("CallTypeArray"), ArrayList)
-        Dim schemaCallRecord As New CallRecordArchive
+        Dim schemaCallRecord As New Schema.CallRecordArchive
 
         'Retrieving the variable names of the Columns that we are going to sort, join and whare on
         Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.StartDateTime.ToString
-        Dim fieldCallType As String = View.CallRecordArchiveList.Fields.CallTypeRef.ToString
+        Dim fieldCallType As String = View.CallRecordArchiveList.Fields.Call_Type.ToString
         Dim DAO As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
         Dim SB As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(DAO)
         SB.AddRawSQLText("Select * ")

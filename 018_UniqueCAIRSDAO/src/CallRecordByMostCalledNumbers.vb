@@ -56,7 +56,7 @@ Public Class CallRecordByMostCalledNumbers
     cb.AddRawSQLText(" INNER JOIN " & tblOrgData.TableName)
     cb.AddRawSQLText(" ON " & tblCallRecord.Fn(Schema.CallRecord.Fields.Org, True) & "=" & tblOrgData.Fn(Schema.OrgData.Fields.OrgId, True))
     cb.AddRawSQLText(" LEFT OUTER JOIN " & tblOrgTCOAssoc.TableName)
-    cb.AddRawSQLText(" ON " & tblOrgTCOAssoc.Fn(Schema.OrgTCOAssoc.Fields.STCO, True) & "=" & tblCallRecord.Fn(Schema.CallRecord.Fields.Org, True))
+    cb.AddRawSQLText(" ON " & tblOrgTCOAssoc.Fn(Schema.OrgTCOAssoc.Fields.TCOGUID, True) & "=" & tblCallRecord.Fn(Schema.CallRecord.Fields.Org, True))
     ' Excludes null, empty and space-only calling numbers.
     cb.AddRawSQLText(" WHERE " & whereCondition1 & "LTRIM(ISNULL(" & tblCallRecord.Fn(Schema.CallRecord.Fields.CallingPhone, False) & ",''))!=''")
     ' Filtering on the association GUID drops the rows that the left join leaves unmatched, so

@@ -71,17 +71,17 @@ Public Class CallRecordList
         Dim oDt As DataTable = oDs.Tables(0)
 
         ' UF-259
-        Dim sLocalTime As String = oDisp.SchemaRef.Fn(View.CallRecordList.Fields.LocalTime, False)
-        Dim sCalledDate As String = oDisp.SchemaRef.Fn(View.CallRecordList.Fields.CalledDate, False)
+        Dim sLocalTime As String = oDisp.SchemaRef.Fn(View.CallRecordList.Fields.Call_Time, False)
+        Dim sCalledDate As String = oDisp.SchemaRef.Fn(View.CallRecordList.Fields.Call_Date, False)
         Dim sTotalCost As String = oDisp.SchemaRef.Fn(View.CallRecordList.Fields.LocalTotalCost, False)
         If oDt.Columns.Contains(sLocalTime) Then
-            Display.Properties.ColumnDataFormat(oDt.Columns(sLocalTime)) = Properties.DataFormat.DateTimeWithSeconds
+            Display.Properties.ColumnDataFormat(oDt.Columns(sLocalTime)) = Properties.DataFormat.DateAndTime
         End If
         If oDt.Columns.Contains(sCalledDate) Then
-            Display.Properties.ColumnDataFormat(oDt.Columns(sCalledDate)) = Properties.DataFormat.Date_
+            Display.Properties.ColumnDataFormat(oDt.Columns(sCalledDate)) = Properties.DataFormat.DateOnly
         End If
         If oDt.Columns.Contains(sTotalCost) Then
-            Display.Properties.ColumnDataFormat(oDt.Columns(sTotalCost)) = Properties.DataFormat.CurrencyWithSymbol
+            Display.Properties.ColumnDataFormat(oDt.Columns(sTotalCost)) = Properties.DataFormat.Currency
         End If
 
     End Sub
@@ -106,9 +106,9 @@ Public Class CallRecordList
         Dim sTo As String = CType(modelState.HashTable("ToDate"), String)
         Dim arCallType As ArrayList = CType(modelState.HashTable("CallTypeArray"), ArrayList)
 
-        Dim oSchema As CallRecord = New CallRecord
-        Dim sFldId As String = View.CallRecordList.Fields.CalledDate.ToString
-        Dim sFldCallType As String = View.CallRecordList.Fields.CallType.ToString
+        Dim oSchema As Schema.CallRecord = New Schema.CallRecord
+        Dim sFldId As String = View.CallRecordList.Fields.Call_Date.ToString
+        Dim sFldCallType As String = View.CallRecordList.Fields.Call_Type.ToString
 
         Dim oHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim oBuilder As New DAOHelper.DAOCommandBuilder(oHelper)
@@ -159,29 +159,29 @@ Public Class CallRecordList
 
 
         oBuilder.AddRawSQLText("Select ")
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.PhoneNumber, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Phone_Number, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CostTypeID, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CallType, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Call_Type, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CountryCode, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Country, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CityName, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.City, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.StateProvinceCode, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.BilledDate, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.BilledAt, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.FunctionalityGUID, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Duration, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CalledDate, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Call_Date, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.LocalTime, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Call_Time, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CalledTime, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Call_Time, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CalculatedCost, False))
         oBuilder.AddCommaToSQLText()
@@ -203,7 +203,7 @@ Public Class CallRecordList
 
 
         oBuilder.AddRawSQLText(" WHERE ")
-        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.PhoneNumber, False), _
+        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.Phone_Number, False), _
                                   "=", _
                                   phoneNumber, _
                                   DbType.String)
@@ -231,7 +231,7 @@ Public Class CallRecordList
         Dim oHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim oBuilder As New DAOHelper.DAOCommandBuilder(oHelper)
         Dim cmd As DbCommand
-        Dim calDateField As String = View.CallRecordList.Fields.CalledDate.ToString
+        Dim calDateField As String = View.CallRecordList.Fields.Call_Date.ToString
         Dim bHasDistinct As Boolean = False
         Dim sDistinct As String
         Dim bIsparent As Boolean = CType(p_modelState.HashTable("IsParent"), boolean)
@@ -329,7 +329,7 @@ Public Class CallRecordList
         Dim oHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim oBuilder As New DAOHelper.DAOCommandBuilder(oHelper)
         Dim cmd As DbCommand
-        Dim calDateField As String = View.CallRecordList.Fields.CalledDate.ToString
+        Dim calDateField As String = View.CallRecordList.Fields.Call_Date.ToString
         Dim nFromRange As Integer = CType(p_modelState.HashTable("FromRange"), Integer)
         Dim nToRange As Integer = CType(p_modelState.HashTable("ToRange"), Integer)
         Dim bIsparent As Boolean = CType(p_modelState.HashTable("IsParent"), boolean)
@@ -383,7 +383,7 @@ Public Class CallRecordList
     Private Sub Do_GetCallChargesDetail(ByVal modelState As Unique.Utilities.ModelState) ' Get Detail for selected Month
         Dim SchCallRecord = New View.PortalCallDetail
         Dim billingPeriodGUID As Guid = New Guid(modelState.HashTable("BillingPeriodGUID").ToString())
-        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And_)
+        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
 
         schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(SchCallRecord.Fn(View.PortalCallDetail.Fields.PUKBillingPeriodGUID, False), "=", billingPeriodGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
@@ -409,11 +409,11 @@ Public Class CallRecordList
         Dim fromDate As DateTime = Convert.ToDateTime(modelState.HashTable("FromDate").ToString())
         Dim toDate As DateTime = Convert.ToDateTime(modelState.HashTable("ToDate").ToString())
         Dim schCall = New View.PortalCallDetailForManager
-        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And_)
+        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
 
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.PUKBillingAccGUID, False), "=", subscriberGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.FromDate, False), "=", fromDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.ToDate, False), "=", toDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.BillingAccountGUID, False), "=", subscriberGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.Bill_From_Date, False), "=", fromDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.Bill_To_Date, False), "=", toDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         GetCallChargeDetails(schCall, modelState, schSearchGroup, False)
 
@@ -425,11 +425,11 @@ Public Class CallRecordList
         Dim toDate As DateTime = Convert.ToDateTime(modelState.HashTable("ToDate").ToString())
         ' UF-685
         Dim schCall = New View.PortalCallDetailForManager
-        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And_)
+        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
 
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.BacGUID, False), "=", bacGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.FromDate, False), "=", fromDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.ToDate, False), "=", toDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.BillingAccountGUID, False), "=", bacGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.Bill_From_Date, False), "=", fromDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.Bill_To_Date, False), "=", toDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         GetCallChargeDetails(schCall, modelState, schSearchGroup, True)
 
@@ -450,11 +450,11 @@ Public Class CallRecordList
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.BilledHistoryGUID, False) + " AS BilledHistoryGUID ")
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText("CONVERT(VARCHAR(25),")
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CalledDate, False) + ",7) As CalledDate,")
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CityName, False) + ",")
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Call_Date, False) + ",7) As CalledDate,")
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.City, False) + ",")
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.StateProvinceCode, False) + ",")
-        oBuilder.AddRawSQLText("SUBSTRING(CONVERT(CHAR(19)," + schCallRecord.Fn(View.CallRecordList.Fields.CalledDate, False) + ",120),12,5) AS CalledTime,")
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.PhoneNumber, False) + " AS Number,")
+        oBuilder.AddRawSQLText("SUBSTRING(CONVERT(CHAR(19)," + schCallRecord.Fn(View.CallRecordList.Fields.Call_Date, False) + ",120),12,5) AS CalledTime,")
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Phone_Number, False) + " AS Number,")
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CostTypeID, False) + ",")
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.OrgCharge, False) + ",")
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.LocalTotalCost, False) & " AS TotalCost ")
@@ -467,13 +467,13 @@ Public Class CallRecordList
                                   DbType.Guid,
                                   True)
         oBuilder.AddRawSQLText(" AND (")
-        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.CalledDate, False), " LIKE ", sLikeText, DbType.String)
+        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.Call_Date, False), " LIKE ", sLikeText, DbType.String)
         oBuilder.AddRawSQLText(" OR ")
-        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.CityName, False), " LIKE ", sLikeText, DbType.String)
+        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.City, False), " LIKE ", sLikeText, DbType.String)
         oBuilder.AddRawSQLText(" OR ")
         oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.StateProvinceCode, False), " LIKE ", sLikeText, DbType.String)
         oBuilder.AddRawSQLText(" OR ")
-        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.PhoneNumber, False), " LIKE ", sLikeText, DbType.String)
+        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.Phone_Number, False), " LIKE ", sLikeText, DbType.String)
         oBuilder.AddRawSQLText(" OR ")
         oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.CostTypeID, False), " LIKE ", sLikeText, DbType.String)
         oBuilder.AddRawSQLText(" OR ")
@@ -496,11 +496,11 @@ Public Class CallRecordList
         Dim toDate As DateTime = Convert.ToDateTime(modelState.HashTable("ToDate").ToString())
         Dim txtToBeSearch As String = modelState.HashTable("SearchText").ToString()
         Dim schCall = New View.PortalCallDetailForManager
-        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And_)
+        Dim schSearchGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
 
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.BacGUID, False), "=", bacGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.FromDate, False), "=", fromDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.ToDate, False), "=", toDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.BillingAccountGUID, False), "=", bacGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.Bill_From_Date, False), "=", fromDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        schSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schCall.Fn(View.PortalCallDetailForManager.Fields.Bill_To_Date, False), "=", toDate, DbType.DateTime, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         If txtToBeSearch <> String.Empty Then
             modelState.HashTable("SearchController_SearchText") = txtToBeSearch
@@ -539,7 +539,7 @@ Public Class CallRecordList
 
         If String.IsNullOrEmpty(sOrder) Then
             sOrder = String.Format(" order by {0}, {1} ", _
-                                   oSchema.Fn(View.CallRecordList.Fields.BilledDate, False), _
+                                   oSchema.Fn(View.CallRecordList.Fields.BilledAt, False), _
                                    oSchema.Fn(View.CallRecordList.Fields.FunctionalityGUID, False))
             sOrderWithAggregateFunctions = sOrder
         End If
@@ -563,8 +563,8 @@ Public Class CallRecordList
                                         "{0}, {1}, {2}, {3}, count(*) as Quantity, " & _
                                         "sum({4}) as Charge from {5}", _
                                     oSchema.Fn(View.CallRecordList.Fields.BacGUID, False), _
-                                    oSchema.Fn(View.CallRecordList.Fields.BilledDate, False), _
-                                    oSchema.Fn(View.CallRecordList.Fields.FullName, False), _
+                                    oSchema.Fn(View.CallRecordList.Fields.BilledAt, False), _
+                                    oSchema.Fn(View.CallRecordList.Fields.Caller_Name, False), _
                                     oSchema.Fn(View.CallRecordList.Fields.FunctionalityGUID, False), _
                                     oSchema.Fn(View.CallRecordList.Fields.LocalTotalCost, False), _
                                     oSchema.ViewName, _
@@ -574,16 +574,16 @@ Public Class CallRecordList
 
             Dim sRecordsGroup As String = String.Format(" group by {0}, {1}, {2}, {3}", _
                                     oSchema.Fn(View.CallRecordList.Fields.BacGUID, False), _
-                                    oSchema.Fn(View.CallRecordList.Fields.BilledDate, False), _
-                                    oSchema.Fn(View.CallRecordList.Fields.FullName, False), _
+                                    oSchema.Fn(View.CallRecordList.Fields.BilledAt, False), _
+                                    oSchema.Fn(View.CallRecordList.Fields.Caller_Name, False), _
                                     oSchema.Fn(View.CallRecordList.Fields.FunctionalityGUID, False))
             oDAOCommand.AddRawSQLText(sRecordsGroup)
             oDAOCommand.AddRawSQLText(")")
 
             Dim sSelectFinal As String = String.Format(" select {0}, {1}, {2}, {3}, Quantity, Charge from rows", _
                                     oSchema.Fn(View.CallRecordList.Fields.BacGUID, False), _
-                                    oSchema.Fn(View.CallRecordList.Fields.BilledDate, False), _
-                                    oSchema.Fn(View.CallRecordList.Fields.FullName, False), _
+                                    oSchema.Fn(View.CallRecordList.Fields.BilledAt, False), _
+                                    oSchema.Fn(View.CallRecordList.Fields.Caller_Name, False), _
                                     oSchema.Fn(View.CallRecordList.Fields.FunctionalityGUID, False))
             oDAOCommand.AddRawSQLText(sSelectFinal)
 
@@ -601,8 +601,8 @@ Public Class CallRecordList
             End Using
 
             Display.Properties.ColumnVisible(oDt.Columns(oSchema.Fn(View.CallRecordList.Fields.BacGUID, False)), True) = False
-            Display.Properties.ColumnVisible(oDt.Columns(oSchema.Fn(View.CallRecordList.Fields.FullName, False)), True) = False
-            Display.Properties.ColumnDataFormat(oDt.Columns("Charge")) = Properties.DataFormat.CurrencyWithSymbol
+            Display.Properties.ColumnVisible(oDt.Columns(oSchema.Fn(View.CallRecordList.Fields.Caller_Name, False)), True) = False
+            Display.Properties.ColumnDataFormat(oDt.Columns("Charge")) = Properties.DataFormat.Currency
 
             Dim oDS As DataSet = New DataSet
             oDS.Tables.Add(oDt)

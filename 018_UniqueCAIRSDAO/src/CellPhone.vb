@@ -117,7 +117,7 @@ Public Class CellPhone : Inherits DAOBase
         Dim sqlLimiter As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(accessDao)
         Dim noRowsPermission As Boolean = False
         Dim noUserPermission As Boolean = False
-        Dim limits As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.AndX)
+        Dim limits As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.[AND])
 
 
         ' With a supervising manager, rows are limited only by the site, account and org
@@ -265,7 +265,7 @@ Public Class CellPhone : Inherits DAOBase
         Dim sqlCmd As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(accessDao)
         Dim schemaCellPhoneMain As New CellPhoneMain()
         Dim schemaCellPhoneCustomerCode = New CellPhoneCustomerCode()
-        Dim schemaBillingCustomerCode As New BillingCustomerCode()
+        Dim schemaBillingCustomerCode As New Common.Schema.BillingCustomerCode()
         'Load all codes for category
         sqlCmd.AddRawSQLText(String.Format("SELECT {0}, {1}, {2}," & vbCrLf &
                                            "        {3},{4}, {5}, " & vbCrLf &
@@ -280,7 +280,7 @@ Public Class CellPhone : Inherits DAOBase
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.BillingAccount, True),
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.TelephoneNumber, True),
                                            schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.Fn_CustomerCodes_GUID, True),
-                                           schemaBillingCustomerCode.Fn(BillingCustomerCode.Fields.Name, True),
+                                           schemaBillingCustomerCode.Fn(Common.Schema.BillingCustomerCode.Fields.Customer_Name, True),
                                            WorkOrderAdjustable.Fields.FK_Hidden1.ToString,
                                            schemaCellPhoneMain.TableName,
                                            schemaCellPhoneCustomerCode.ViewName,
@@ -288,7 +288,7 @@ Public Class CellPhone : Inherits DAOBase
                                            schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.FK_CellPhoneMainGUID, True),
                                            schemaBillingCustomerCode.TableName,
                                            schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.Fn_CustomerCodes_GUID, True),
-                                           schemaBillingCustomerCode.Fn(BillingCustomerCode.Fields.GUID, True),
+                                           schemaBillingCustomerCode.Fn(Common.Schema.BillingCustomerCode.Fields.GUID, True),
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.GUID, True),
                                            GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))))
         Dim sqlDB = sqlCmd.BuildDbCommand(True)

@@ -201,7 +201,7 @@ Public Class Circuit : Inherits DAOBase
         daoCB.AddSQLExpression(v.Fn(Common.Schema.Circuit.Fields.GUID), "=", p_modelState.HashTable(Common.Schema.Circuit.Fields.GUID.ToString), DbType.Guid)
 
         Dim cmd As DbCommand = daoCB.BuildDbCommand()
-        cmd.CommandTimeout = Display.DisplayBuilder.CommandTimeout
+        cmd.CommandTimeout = Common.Display.DisplayBuilder.CommandTimeout
         Dim ds As DataSet = daoHelper.DB.ExecuteDataSet(cmd)
         ' The result table is renamed to the view name so callers can look it up by that name.
         ds.Tables(0).TableName = v.ViewName
@@ -210,7 +210,7 @@ Public Class Circuit : Inherits DAOBase
     End Sub
 
     Private Sub Do_GetConnectivityBySegmentGUID(ByVal p_modelState As Utilities.ModelState)
-        Connectivity.GetConnectivityByRecordInModel(p_modelState, m_UserPrivs, Common.Schema.Assignment.Fields.Segment_GUID)
+        Connectivity.GetConnectivityByRecordInModel(p_modelState, m_UserPrivs, Common.Schema.Assignment.Fields.SegmentGUID)
     End Sub
 
     Private Sub DoListByActiveAccount(ByVal p_modelState As Utilities.ModelState)
@@ -265,7 +265,7 @@ Public Class Circuit : Inherits DAOBase
             End If
 
             If UserPrivileges.IsLimitedByAccount Then
-                group.AddGroupToSearch(UserPrivileges.LimitByAccountAddSearch(vW_CircuitList.ViewName, vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.Account_GUID)))
+                group.AddGroupToSearch(UserPrivileges.LimitByAccountAddSearch(vW_CircuitList.ViewName, vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.BillingAccountGUID)))
 
             End If
 
@@ -362,7 +362,7 @@ Public Class Circuit : Inherits DAOBase
         End If
 
         Dim cmd As DbCommand = daoCB.BuildDbCommand(True)
-        cmd.CommandTimeout = Display.DisplayBuilder.CommandTimeout
+        cmd.CommandTimeout = Common.Display.DisplayBuilder.CommandTimeout
         Dim ds As DataSet = daoH.DB.ExecuteDataSet(cmd)
         ds.Tables(0).TableName = vW_CircuitList.ViewName
 

@@ -22,8 +22,8 @@ Public Class CircuitAlternateName
         Dim o As New DAOBaseHelper("Circuit Alternate Names", DAOBaseHelper.Options.None)
 
         ' Sorting for general lists: by name type, then by circuit name.
-        o.PrimarySortField = Schema.View.CircuitAlternateNameList.Fields.AlternateCircutNameType.ToString
-        o.SecondarySortField = Schema.View.CircuitAlternateNameList.Fields.CircuitName.ToString
+        o.PrimarySortField = Schema.View.CircuitAlternateNameList.Fields.Alternate_Name.ToString
+        o.SecondarySortField = Schema.View.CircuitAlternateNameList.Fields.Circuit_Name.ToString
 
         o.SourceSchema = New Schema.CircuitAlternateName
 

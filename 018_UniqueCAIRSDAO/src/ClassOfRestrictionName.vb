@@ -9,8 +9,8 @@ Public Class ClassOfRestrictionName : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper(New Common.Actions.ClassOfRestrictionName, "Class of Restriction Name")
-        result.PrimarySortField = Schema.ClassOfRestrictionName.Fields.Name.ToString
-        result.SourceSchema = New Schema.ClassOfRestrictionName
+        result.PrimarySortField = Common.Schema.ClassOfRestrictionName.Fields.Class_Of_Restriction_Name.ToString
+        result.SourceSchema = New Common.Schema.ClassOfRestrictionName
         result.Displays.InsertUpdate = "ClassOfRestrictionName.InsertUpdate"
         result.Displays.List = "ClassOfRestrictionName.InsertUpdate"
         Return result

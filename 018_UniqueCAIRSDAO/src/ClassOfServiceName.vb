@@ -9,8 +9,8 @@ Public Class ClassOfServiceName : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper(New Common.Actions.ClassOfServiceName, "Class of Service Name")
-        result.PrimarySortField = Schema.ClassOfServiceName.Fields.Name.ToString
-        result.SourceSchema = New Schema.ClassOfServiceName
+        result.PrimarySortField = Common.Schema.ClassOfServiceName.Fields.Name.ToString
+        result.SourceSchema = New Common.Schema.ClassOfServiceName
         result.Displays.InsertUpdate = "ClassOfServiceName.InsertUpdate"
         result.Displays.List = "ClassOfServiceName.InsertUpdate"
         Return result

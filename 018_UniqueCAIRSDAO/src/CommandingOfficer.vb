@@ -16,7 +16,7 @@ Public Class CommandingOfficer
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim m_settings As New DAOBaseHelper(New Actions.CommandingOfficer, "Commanding Officer")
-        m_settings.PrimarySortField = Schema.CommandingOfficer.Fields.Abbreviation.ToString
+        m_settings.PrimarySortField = Schema.CommandingOfficer.Fields.Commanding_Officer.ToString
         m_settings.SourceSchema = New Schema.CommandingOfficer
         m_settings.Displays.InsertUpdate = "CommandingOfficer.InsertUpdate"
         m_settings.Displays.List = "CommandingOfficer.List"
@@ -43,8 +43,8 @@ Public Class CommandingOfficer
 
         Dim resolvedView As New View.SubCommandingOfficerResolved
         Dim p_orderByClause As String = MyBase.DoList_OrderByClause(p_modelState, " ORDER BY " & _
-            resolvedView.Fn(SubscriberMain.Fields.LastName) & "," & _
-            resolvedView.Fn(SubscriberMain.Fields.FirstName))
+            resolvedView.Fn(SubscriberMain.Fields.Last_Name) & "," & _
+            resolvedView.Fn(SubscriberMain.Fields.First_Name))
         Dim additionalFields As String = resolvedView.FnAdditional(View.SubCommandingOfficerResolved.AdditionalFields.Subscriber_COModified)
 
         MyBase.DoList(p_modelState, "Subscribers.List.ListWithCOGuid", additionalFields, p_orderByClause)

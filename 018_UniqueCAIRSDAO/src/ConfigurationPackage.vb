@@ -28,7 +28,7 @@ Public Class ConfigurationPackage
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim ds As New DAOBaseHelper(New Actions.ConfigurationPackage, "Configuration Package")
-        ds.PrimarySortField = Schema.ConfigurationPackage.Fields.Name.ToString
+        ds.PrimarySortField = Schema.ConfigurationPackage.Fields.Package_Name.ToString
         ds.SourceSchema = New Schema.ConfigurationPackage
         ds.Displays.InsertUpdate = "ConfigurationPackage.InsertUpdate"
         ds.Displays.List = "ConfigurationPackage.List"
@@ -82,7 +82,7 @@ Public Class ConfigurationPackage
         cBuilder.AddRawSQLText("SELECT " & tableSchema.TableName & ".*")
         cBuilder.AddRawSQLText(" FROM " & tableSchema.TableName)
         cBuilder.AddRawSQLText(" WHERE ")
-        cBuilder.AddSQLExpression(tableSchema.Fn(Schema.ConfigurationPackageOrgAssoc.Fields.ConfigurationPackageGUID, True), "=", tableSchema.Fn(Schema.ConfigurationPackageOrgAssoc.Fields.ConfigurationPackageGUID), accountGUID, DbType.Guid, True)
+        cBuilder.AddSQLExpression(tableSchema.Fn(Schema.ConfigurationPackageOrgAssoc.Fields.PackageGUID, True), "=", tableSchema.Fn(Schema.ConfigurationPackageOrgAssoc.Fields.PackageGUID), accountGUID, DbType.Guid, True)
 
         Return cBuilder.BuildDbCommand(True)
     End Function
@@ -126,7 +126,7 @@ Public Class ConfigurationPackage
         Dim doHelper As DAOHelper = New DAOHelper()
         Dim tableschemaAccount As New ConfigurationPackageOrgAssoc()
         Dim tableschema As New OrgData()
-        Dim TableSchemaOrgLevel As New OrgLevel
+        Dim TableSchemaOrgLevel As New Schema.OrgLevel
         Dim ds, dsReturn As New DataSet
 
         Dim dataAdapter As DbDataAdapter = doHelper.GetAdapterWithCommandBuilder()
@@ -137,14 +137,14 @@ Public Class ConfigurationPackage
         cBuilder.AddRawSQLText("SELECT " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.GUID))
         cBuilder.AddRawSQLText("," & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.ParentGUID))
         cBuilder.AddRawSQLText("," & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.Name))
-        cBuilder.AddRawSQLText(",(SELECT " & TableSchemaOrgLevel.TableName & "." & TableSchemaOrgLevel.Fn(OrgLevel.Fields.Name))
+        cBuilder.AddRawSQLText(",(SELECT " & TableSchemaOrgLevel.TableName & "." & TableSchemaOrgLevel.Fn(Schema.OrgLevel.Fields.Name))
         cBuilder.AddRawSQLText(" FROM " & TableSchemaOrgLevel.TableName & " ")
-        cBuilder.AddRawSQLText("WHERE " & TableSchemaOrgLevel.TableName & "." & TableSchemaOrgLevel.Fn(OrgLevel.Fields.GUID) & " = ")
+        cBuilder.AddRawSQLText("WHERE " & TableSchemaOrgLevel.TableName & "." & TableSchemaOrgLevel.Fn(Schema.OrgLevel.Fields.GUID) & " = ")
         cBuilder.AddRawSQLText(tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.OrgLevelGUID) & ") AS LevelName ,")
         cBuilder.AddRawSQLText(tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.OrgLevelGUID) & ", ")
         cBuilder.AddRawSQLText("(SELECT count(*) FROM " & tableschemaAccount.TableName & " ")
-        cBuilder.AddRawSQLText("WHERE " & tableschemaAccount.Fn(ConfigurationPackageOrgAssoc.Fields.OrgGUID) & " = " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.GUID) & " ")
-        cBuilder.AddRawSQLText("AND " & tableschemaAccount.Fn(ConfigurationPackageOrgAssoc.Fields.ConfigurationPackageGUID) & " = '" & accountGUID.ToString & "') AS HasAccess ")
+        cBuilder.AddRawSQLText("WHERE " & tableschemaAccount.Fn(ConfigurationPackageOrgAssoc.Fields.OrganizationGUID) & " = " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.GUID) & " ")
+        cBuilder.AddRawSQLText("AND " & tableschemaAccount.Fn(ConfigurationPackageOrgAssoc.Fields.PackageGUID) & " = '" & accountGUID.ToString & "') AS HasAccess ")
         ' Ordering by level and then name carries into the row order of both split tables.
         cBuilder.AddRawSQLText("FROM " & tableschema.TableName & " ORDER BY " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.OrgLevelGUID))
         cBuilder.AddRawSQLText(" , " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.Name))

@@ -15,7 +15,7 @@ Public Class ConfigurationPackageAssoc
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim ds As New DAOBaseHelper(New Actions.ConfigurationPackageAssoc, "Configuration Package Associated Data")
-        ds.ParentGuidFieldName = Schema.ConfigurationPackageSetAssoc.Fields.ConfigurationPackageGUID.ToString
+        ds.ParentGuidFieldName = Schema.ConfigurationPackageSetAssoc.Fields.PackageGUID.ToString
         ds.PrimaryKeyName = ds.ParentGuidFieldName
         ds.UpdateActionAllowsAllChanges = True
         ds.SourceSchema = New Schema.ConfigurationPackageSetAssoc
@@ -28,7 +28,7 @@ Public Class ConfigurationPackageAssoc
     ''' ReturnValue True, without running the base select.
     ''' </summary>
     Protected Overrides Sub DoSelect(ByVal p_modelState As Utilities.ModelState)
-        Dim accPackage As Schema.ConfigurationPackage.PackageType = CType(p_modelState.HashTable(Schema.ConfigurationPackage.Fields.PackageType.ToString), Schema.ConfigurationPackage.PackageType)
+        Dim accPackage As Schema.ConfigurationPackage.PackageType = CType(p_modelState.HashTable(Schema.ConfigurationPackage.Fields.Package_Type.ToString), Schema.ConfigurationPackage.PackageType)
 
         Select Case accPackage
             Case Schema.ConfigurationPackage.PackageType.Families

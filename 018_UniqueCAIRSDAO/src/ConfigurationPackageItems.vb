@@ -71,7 +71,7 @@ Public Class ConfigurationPackageItems
         If p_modelState.HashTable.Contains(stType) Then
             Dim _isEquip As Boolean = CType(p_modelState.HashTable(stType), Boolean)
 
-            Dim stField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.Equipment.ToString()
+            Dim stField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.Equipment_Name.ToString()
             Dim _search As New Utilities.Search.Item(stField, "=", _isEquip, DbType.Boolean)
             searchGroup.AddItemToSearch(_search)
         End If
@@ -103,13 +103,13 @@ Public Class ConfigurationPackageItems
 
         Dim ds = CType(p_modelState.HashTable("DataSet"), DataSet)
 
-        ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost_Type_Guid.ToString()).Caption = _costCaption & " Type"
+        ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()).Caption = _costCaption & " Type"
         ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()).Caption = _costCaption & " Name"
 
         ' Captions come from enum names with underscores turned into spaces. For example,
         ' Subcost_Name becomes "Subcost Name".
         ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost.ToString()).Caption = Replace(Schema.EquipmentServiceMain.Fields.Subcost_Name.ToString(), "_", Space(1))
-        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.Billable_Item_Guid.ToString()).Caption = Replace(Schema.EquipmentServiceItem.Fields.Entity_Name.ToString(), "_", Space(1))
+        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption = Replace(Schema.EquipmentServiceItem.Fields.Entity_Name.ToString(), "_", Space(1))
     End Sub
 
     ''' <summary>
@@ -132,7 +132,7 @@ Public Class ConfigurationPackageItems
         If p_modelState.HashTable.Contains("DataSet") Then
             GetDropdown_ForDataset(p_modelState, CType(p_modelState.HashTable("DataSet"), DataSet))
         Else
-            Dim stEquipField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost_Type_Guid.ToString()
+            Dim stEquipField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()
             Dim stItemField As String = Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()
             ' If both keys are present, the type key takes precedence, and a stock item list is
             ' built only when the type key is absent.
@@ -182,12 +182,12 @@ Public Class ConfigurationPackageItems
 
         Dim cb As DAOHelper.DAOCommandBuilder = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, availView.Fn(Schema.EquipmentServiceItem.Fields.Guid), {availView.Fn(Schema.EquipmentServiceItem.Fields.Entity_Name)}, availView.ViewName, True)
 
-        Dim packItemGuid As Guid = CType(p_modelState.HashTable(Schema.ConfigurationPackageItems.Fields.Billable_Item_Guid.ToString()), Guid)
+        Dim packItemGuid As Guid = CType(p_modelState.HashTable(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()), Guid)
         Dim packEntityName As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.Configuration_Package_Items_Guid.ToString()
         Dim entityName As Object = p_modelState.HashTable(packEntityName)
 
-        Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupAnd)
-        Dim entityNameGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupAnd)
+        Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
+        Dim entityNameGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         entityNameGrp.AddItemToSearch(New Utilities.Search.Item(availView.Fn(Schema.EquipmentServiceItem.Fields.Billable_Cost_GUID), "=", equipGuid, System.Data.DbType.Guid))
         If Not Utilities.GuidHelper.IsGuidValueEmpty(entityName) Then
             'Add billable item if exists in package item and entity type is not yet updated
@@ -197,7 +197,7 @@ Public Class ConfigurationPackageItems
         srchGrp.AddGroupToSearch(entityNameGrp)
 
         'Get all available items (that were not already used in a package)
-        Dim dupeNamesGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupOr)
+        Dim dupeNamesGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
         ' An item is offered only if no package item uses it yet, or if it is the one the current
         ' package item already holds. This keeps the current choice visible.
         dupeNamesGroup.AddItemToSearch(New Utilities.Search.Item(availView.FnAdditional(Schema.View.EquipmentServiceItemAvailability.AdditionalFields.Configuration_Package_Items_Guid), " IS ", System.DBNull.Value, System.Data.DbType.Guid))
@@ -230,14 +230,14 @@ Public Class ConfigurationPackageItems
 
         Dim packGuid As Object = p_modelState.HashTable(Schema.View.ConfigurationPackageItemList.AdditionalFields.Configuration_Package_Items_Guid.ToString())
 
-        Dim serGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupAnd)
+        Dim serGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         serGrp.AddItemToSearch(New Utilities.Search.Item(schInv.Fn(Schema.EquipmentServiceItem.Fields.Billable_Cost_GUID, False), "=", equipGuid, System.Data.DbType.Guid))
 
         ' An empty package GUID adds no Package filter, so items of this cost are listed whatever
         ' package they belong to.
         If Not Utilities.GuidHelper.IsGuidValueEmpty(packGuid) Then
             Dim packGuidValue = CType(packGuid, Guid)
-            Dim dupeNamesGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupOr)
+            Dim dupeNamesGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
             dupeNamesGroup.AddItemToSearch(New Utilities.Search.Item(schInv.Fn(Schema.EquipmentServiceItem.Fields.Package, False), "=", packGuidValue, System.Data.DbType.Guid))
             dupeNamesGroup.AddItemToSearch(New Utilities.Search.Item(schInv.Fn(Schema.EquipmentServiceItem.Fields.Package, False), " IS ", System.DBNull.Value, System.Data.DbType.Guid))
 
@@ -334,7 +334,7 @@ Public Class ConfigurationPackageItems
         cb.AddRawSQLText(" FROM ")
         cb.AddRawSQLText(schDropCost.ViewName)
 
-        Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupAnd)
+        Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         srchGrp.AddItemToSearch(New Utilities.Search.Item(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Configuration_Package_Guid), "=", packageGUID, System.Data.DbType.Guid))
 
         cb.AddWhereClauseFromSearchGroup(srchGrp, True)
@@ -356,7 +356,7 @@ Public Class ConfigurationPackageItems
         Dim dtSubcost As DataTable = GetDropdown_ForDataset_BillableItemGUID_BuildTable(p_modelState, ds, schDropItem, packageGUID)
         FillMissingDataValueField(dtSubcost, "(none)")
 
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtSubcost, Schema.ConfigurationPackageItems.Fields.Billable_Item_Guid.ToString())
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtSubcost, Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString())
     End Sub
 
 
@@ -372,7 +372,7 @@ Public Class ConfigurationPackageItems
         cb.AddRawSQLText(" FROM ")
         cb.AddRawSQLText(schDropItem.ViewName)
 
-        Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupAnd)
+        Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         srchGrp.AddItemToSearch(New Utilities.Search.Item(schDropItem.Fn(Schema.View.PackageBillableItemDropdown.Fields.Configuration_Package_Guid), "=", PackageGUID, System.Data.DbType.Guid))
 
         cb.AddWhereClauseFromSearchGroup(srchGrp, True)
@@ -411,7 +411,7 @@ Public Class ConfigurationPackageItems
 
     Private Function GetDropdown_ForEquipmentFields_BuildTable(ByVal p_modelState As Utilities.ModelState, ByVal schBillCost As Schema.EquipmentServiceMain,
                                                                 ByVal fnFirstField As String, ByVal fnSecondField As String) As DataTable
-        Dim stEquipField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost_Type_Guid.ToString()
+        Dim stEquipField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()
         Dim equipGuid As Guid = CType(p_modelState.HashTable(stEquipField), Guid)
 
         Dim helper As New DAO.DAOHelper(Nothing, Nothing, Nothing)
@@ -421,7 +421,7 @@ Public Class ConfigurationPackageItems
                                                              schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Is_Tax, False), schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Tax_Calculation_Type, False)},
                                                             schBillCost.TableName, True)
 
-        Dim serGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.GroupAnd)
+        Dim serGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         serGrp.AddItemToSearch(New Utilities.Search.Item(schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_Guid, False), "=", equipGuid, System.Data.DbType.Guid))
         cbData.AddWhereClauseFromSearchGroup(serGrp, True)
 

@@ -19,7 +19,7 @@ Public Class ConfigurationPackageWoSiteOrg : Inherits DAOBase
         helper.Displays.List = "ConfigurationPackageWoSiteOrg.List"
         Dim s As New Schema.View.ConfigurationPackageWoSiteOrgList
         helper.SourceSchema = s
-        helper.PrimarySortField = s.Fn(Schema.ConfigurationPackage.Fields.ConfigurationName)
+        helper.PrimarySortField = s.Fn(Schema.ConfigurationPackage.Fields.Package_Name)
         helper.Displays.InsertUpdate = "ConfigurationPackageWoSiteOrg.InsertUpdate"
         Return helper
     End Function

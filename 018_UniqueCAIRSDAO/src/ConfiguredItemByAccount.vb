@@ -81,7 +81,7 @@ Public Class ConfiguredItemByAccount
             p_modelState.HashTable("GUID") = recordGuid
             ' The "Trouble Ticket" flag is set only for trouble ticket items; for other types the
             ' entry is left as it was.
-            If assignmentItemType = DTO.Table.BilledAssignment.ItemType.TroubleTicket Then
+            If assignmentItemType = DTO.Table.BilledAssignment.ItemType.Order_or_Trouble Then
                 Dim troubleTicket As Boolean = IsTroubleTicket(recordGuid, pDaoMan)
                 p_modelState.HashTable("Trouble Ticket") = troubleTicket
             End If
@@ -94,12 +94,12 @@ Public Class ConfiguredItemByAccount
     ''' </summary>
     Private Function IsTroubleTicket(orderTicketGuid As Guid, daoManager As IDAOManager) As Boolean
         Dim pCmdBldr As ICommandBuilder = daoManager.CreateCommandBuilder
-        Dim woSchema As New WorkOrderMain
+        Dim woSchema As New Common.Schema.WorkOrderMain
         Dim fieldList As New List(Of DAODataCommand.ISelectField)
-        fieldList.Add(DAODataCommand.SelectField.CreateMatching(woSchema.Fn(WorkOrderMain.Fields.Trouble_Ticket, False), SQLAggregateFunction.None))
+        fieldList.Add(DAODataCommand.SelectField.CreateMatching(woSchema.Fn(Common.Schema.WorkOrderMain.Fields.IsTroubleTicket, False), SQLAggregateFunction.None))
         pCmdBldr.AddSelectFromTableWithFieldList(fieldList, woSchema.TableName, False)
         pCmdBldr.AddWhereClause()
-        pCmdBldr.AddSQLExpression(woSchema.Fn(WorkOrderMain.Fields.GUID, False), "=", orderTicketGuid, DbType.Guid)
+        pCmdBldr.AddSQLExpression(woSchema.Fn(Common.Schema.WorkOrderMain.Fields.GUID, False), "=", orderTicketGuid, DbType.Guid)
         Using p_dbAcc As DbCommand = pCmdBldr.BuildDbCommand(True)
             Dim scalar As Object = daoManager.ExecutionManager.ExecuteScalar(p_dbAcc)
             Return ConvHelper.TryBoolean(scalar, False)

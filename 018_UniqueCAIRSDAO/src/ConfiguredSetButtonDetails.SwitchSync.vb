@@ -104,11 +104,11 @@ Public Class ConfiguredSetButtonDetails
         End If
 
         'Get records to sync
-        Dim syncTypes As Schema.SwitchSyncProject.RecordsToSync = Nothing
+        Dim syncTypes As DTO.Table.SwitchSyncProject.RecordsToSync = Nothing
         ' When the key is absent, syncTypes keeps the enum's zero value. That value is used in
         ' the comparison below and is passed to GetRecordsToSync as is.
         If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then
-            syncTypes = CType(p_modelState.HashTable.Item("SwitchDataSync.RecordsToSync"), SwitchSyncProject.RecordsToSync)
+            syncTypes = CType(p_modelState.HashTable.Item("SwitchDataSync.RecordsToSync"), DTO.Table.SwitchSyncProject.RecordsToSync)
         End If
 
         ' Without a caller-supplied helper, the process name is stored in p_modelState first,
@@ -131,7 +131,7 @@ Public Class ConfiguredSetButtonDetails
         ' number descending, then function key ascending. The other order uses the plain
         ' columns, all ascending, and puts function key before number. Rows are handled in
         ' exactly this order, so changing it changes which record each handler meets first.
-        If (syncTypes = SwitchSyncProject.RecordsToSync.Out_of_Sync_Records) Then
+        If (syncTypes = DTO.Table.SwitchSyncProject.RecordsToSync.Out_of_Sync_Records) Then
             m_sql = $"{Schema.DirectoryLine.Fields.PortGUID.ToString}_CAIRS DESC," &
                     $"{Schema.SetButton.Fields.PortAppearance_Position.ToString}_CAIRS DESC," &
                     $"{Schema.SetButton.Fields.PortAppearance_Number.ToString}_CAIRS DESC," &
@@ -157,7 +157,7 @@ Public Class ConfiguredSetButtonDetails
             ' rather than the highest.
             Using syncCmds As New SyncCommands(False)
                 Using compareAndSyncCmds As New CompareAndSyncCommands
-                    m_ServiceLogHelper.UpdateMessage("Begin Import " & dt.Rows.Count & " Records", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+                    m_ServiceLogHelper.UpdateMessage("Begin Import " & dt.Rows.Count & " Records", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
                     'Iterate and Sync Based on Record State
                     Dim SetSyncNotInCairs As New SetSync_NotInCAIRS(Me)
                     Dim SetSyncNotInSwitch As New SetSync_NotInSwitch(Me)
@@ -184,7 +184,7 @@ Public Class ConfiguredSetButtonDetails
                                 Dim elapsed As Long = sw.ElapsedMilliseconds
                                 ' Row + 1 gives a 1-based record number in the log, so the
                                 ' first row is reported as Record 1.
-                                m_ServiceLogHelper.UpdateMessage("DoNotInCAIRS Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+                                m_ServiceLogHelper.UpdateMessage("DoNotInCAIRS Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
                             ElseIf CInt(dt.Rows(Row)("Record_State")) = SwitchSyncProject.RecordState.NotInSwitch Then
                                 ' In auto-update runs, rows missing from the switch are
                                 ' skipped before any handler runs. Continue For also bypasses
@@ -198,14 +198,14 @@ Public Class ConfiguredSetButtonDetails
                                 SetSyncNotInSwitch.DoNotInSwitch(SetSyncSharedProcs, dt.Rows(Row), syncCmds, m_ServiceLogHelper, SetLoader)
                                 sw.Stop()
                                 Dim elapsed As Long = sw.ElapsedMilliseconds
-                                m_ServiceLogHelper.UpdateMessage("DoNotInSwitch Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+                                m_ServiceLogHelper.UpdateMessage("DoNotInSwitch Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
                             ElseIf CInt(dt.Rows(Row)("Record_State")) = SwitchSyncProject.RecordState.OutOfSync Then
                                 'No need to Do anything but send to Set Sync.  Set Sync will call Assignment Sync
                                 sw.Start()
                                 SetSyncOutOfSync.DoOutOfSync(SetSyncSharedProcs, dt.Rows(Row), syncCmds, compareAndSyncCmds, m_SwitchFeatureData, m_ServiceLogHelper, SetLoader)
                                 sw.Stop()
                                 Dim elapsed As Long = sw.ElapsedMilliseconds
-                                m_ServiceLogHelper.UpdateMessage("DoOutOfSync Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+                                m_ServiceLogHelper.UpdateMessage("DoOutOfSync Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
                             End If
                             'Set in sync
                             SwitchSync.SetRecordToInSync(GuidHelper.ObjectToGuid(dt.Rows(Row)("GUID")), "ConfiguredSetDataSync")
@@ -241,8 +241,8 @@ Public Class ConfiguredSetButtonDetails
         sw.Stop()
         Dim time As Long = sw.ElapsedMilliseconds
 
-        m_ServiceLogHelper.UpdateMessage("Added Assignment Records, Elapsed: " & time, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
-        m_ServiceLogHelper.UpdateMessage("End Import", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+        m_ServiceLogHelper.UpdateMessage("Added Assignment Records, Elapsed: " & time, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
+        m_ServiceLogHelper.UpdateMessage("End Import", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
     End Sub
 #End Region
 
@@ -414,7 +414,7 @@ Public Class ConfiguredSetButtonDetails
                 m_schNumberPlanListing = New Common.Schema.NumberPlanListing
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim cmdBuilderSelect As New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                cmdBuilderSelect.AddRawSQLText("SELECT " & SchNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.DirectoryNumber, False) & " FROM " & m_schNumberPlanListing.TableName)
+                cmdBuilderSelect.AddRawSQLText("SELECT " & SchNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.Directory_Number, False) & " FROM " & m_schNumberPlanListing.TableName)
                 cmdBuilderSelect.AddRawSQLText(" WHERE " & m_schNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False) & " = ")
                 cmdBuilderSelect.AddSQLParameter(m_schNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False), Guid.Empty, DbType.Guid)
                 m_dbCmd = cmdBuilderSelect.BuildDbCommand(True)
@@ -490,7 +490,7 @@ Public Class ConfiguredSetButtonDetails
                 m_schSwitch = New Schema.Switch
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim cmdBuilderSelect As New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                cmdBuilderSelect.AddRawSQLText("SELECT " & SchSwitch.Fn(Schema.Switch.Fields.SwitchType, False) & " FROM " & m_schSwitch.TableName)
+                cmdBuilderSelect.AddRawSQLText("SELECT " & SchSwitch.Fn(Schema.Switch.Fields.Switch_Type, False) & " FROM " & m_schSwitch.TableName)
                 cmdBuilderSelect.AddRawSQLText(" WHERE " & m_schSwitch.Fn(Schema.Switch.Fields.GUID, False) & " = ")
                 cmdBuilderSelect.AddSQLParameter(m_schSwitch.Fn(Schema.Switch.Fields.GUID, False), Guid.Empty, DbType.Guid)
 
@@ -910,7 +910,7 @@ Public Class ConfiguredSetButtonDetails
                 cmdBuilderSelect.AddRawSQLText(String.Format("SELECT {0} FROM {1} WHERE ", m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, False), m_schSetTypeBySwitchType.TableName))
                 cmdBuilderSelect.AddSQLExpression(m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchModelGUID, False), "=", Guid.Empty, DbType.Guid)
                 cmdBuilderSelect.AddRawSQLText(" AND ")
-                cmdBuilderSelect.AddSQLExpression(m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SetType, False), "=", -1, DbType.Int32)
+                cmdBuilderSelect.AddSQLExpression(m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, False), "=", -1, DbType.Int32)
                 m_dbCmd = cmdBuilderSelect.BuildDbCommand(True)
             End Sub
 
@@ -1014,7 +1014,7 @@ Public Class ConfiguredSetButtonDetails
                 Else
                     cmdBuilderSelect.AddRawSQLText($"SELECT MIN({ schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.MatrixKey, False)}) FROM {schTempBtn.TableName} WHERE ")
                 End If
-                cmdBuilderSelect.AddSQLExpression(schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.SetType_BySwitchTypeGUID, False), "=", Guid.Empty, DbType.Guid)
+                cmdBuilderSelect.AddSQLExpression(schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID, False), "=", Guid.Empty, DbType.Guid)
 
                 m_dbCmd = cmdBuilderSelect.BuildDbCommand(True)
             End Sub

@@ -48,7 +48,7 @@ Public Class ConfiguredSetDataSync
     Protected Overrides Sub DoList(ByVal p_modelState As Unique.Utilities.ModelState)
         p_modelState.HashTable("NoDropDown") = True     'Don't build drop downs.
         Dim guid1 As Guid = p_modelState.HashTable("GUID")
-        Dim SyncState As Schema.SwitchSyncProject.SyncRecordProcessingState = CType(p_modelState.HashTable(SwitchSyncCommonFields.Processing_State.ToString), Byte)
+        Dim SyncState As DTO.Table.SwitchSyncProject.SyncRecordProcessingState = CType(p_modelState.HashTable(SwitchSyncCommonFields.Processing_State.ToString), Byte)
         Dim notInSwitchRecords As Boolean = False
         ' Optional flag; without it the list shows the normal sync view.
         If p_modelState.HashTable.Contains("NotInSwitchRecords") Then notInSwitchRecords = p_modelState.HashTable("NotInSwitchRecords")
@@ -71,7 +71,7 @@ Public Class ConfiguredSetDataSync
                 ' Not-in-switch view: only the first five columns and the _CAIRS columns remain
                 ' visible.
                 Unique.CAIRS.Common.Display.Properties.ColumnVisible(dc, True) = False
-            ElseIf SyncState = Schema.SwitchSyncProject.SyncRecordProcessingState.Live AndAlso dc.ColumnName.Contains("_CAIRS") AndAlso Not notInSwitchRecords Then
+            ElseIf SyncState = DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Live AndAlso dc.ColumnName.Contains("_CAIRS") AndAlso Not notInSwitchRecords Then
                 ' Live rows outside the not-in-switch view hide the CAIRS columns and show only
                 ' the switch values.
                 Unique.CAIRS.Common.Display.Properties.ColumnVisible(dc, True) = False
@@ -113,18 +113,18 @@ Public Class ConfiguredSetDataSync
     Protected Overridable Function GetCounts(ByVal projectGuid As Guid, ByVal tableName As String) As DataTable
         Dim DAO As New DAOHelper(Nothing, Nothing, Nothing)
         Dim Cmd As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(DAO)
-        Dim inSync As String = GetProcessValueFromEnum(Unique.CAIRS.Common.Schema.SwitchSyncProject.SyncRecordProcessingState.Live)
-        Dim inProcess As String = GetProcessValueFromEnum(Unique.CAIRS.Common.Schema.SwitchSyncProject.SyncRecordProcessingState.InProcess)
-        Dim inProgress As String = GetProcessValueFromEnum(Unique.CAIRS.Common.Schema.SwitchSyncProject.SyncRecordProcessingState.InQueue)
-        Dim notInSwitch As String = GetRecordValueFromEnum(Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.NotInSwitch)
+        Dim inSync As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Live)
+        Dim inProcess As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InProcess)
+        Dim inProgress As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InQueue)
+        Dim notInSwitch As String = GetRecordValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SwitchSyncRecordState.NotInSwitch)
         Cmd.AddRawSQLText("SELECT COUNT(*) AS [Total], ")
         ' Enum values are written into the SQL as integer literals; Live rows count as in sync.
         Cmd.AddRawSQLText("SUM(CASE WHEN Processing_State = " & inSync & " THEN 1 ELSE 0 END) AS InSync, ")
         Cmd.AddRawSQLText("SUM(CASE WHEN Record_State = " & notInSwitch & " THEN 1 ELSE 0 END) AS NotInSwitch, ")
         'This is done in a subcall so that it can be called for both OutOfSync and NotInCairs
-        GetOutOfSyncSubCount(Cmd, "OutOfSync", Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.InCAIRS)
+        GetOutOfSyncSubCount(Cmd, "OutOfSync", Unique.CAIRS.DTO.Table.SwitchSyncProject.SwitchSyncRecordState.InCAIRS)
         ' NotInCAIRS applies the same out-of-sync rule to rows whose record state is NewRecord.
-        GetOutOfSyncSubCount(Cmd, "NotInCAIRS", Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.NewRecord)
+        GetOutOfSyncSubCount(Cmd, "NotInCAIRS", Unique.CAIRS.DTO.Table.SwitchSyncProject.SwitchSyncRecordState.NewRecord)
         ' UnableToSync counts rows whose Status contains EXCEPTION and that are not Live, not
         ' InQueue and not NotInSwitch. It must stay the last column, because it has no trailing
         ' comma before FROM.
@@ -146,9 +146,9 @@ Public Class ConfiguredSetDataSync
     ''' because NOT LIKE never matches a NULL Status. The column ends with ", ", so another column
     ''' must always follow it.
     ''' </summary>
-    Private Sub GetOutOfSyncSubCount(ByVal cmdBldr As DAOHelper.DAOCommandBuilder, ByVal fieldName As String, ByVal recordState As Schema.SwitchSyncProject.SwitchSyncRecordState)
-        Dim inSync As String = GetProcessValueFromEnum(Unique.CAIRS.Common.Schema.SwitchSyncProject.SyncRecordProcessingState.Live)
-        Dim inProcess As String = GetProcessValueFromEnum(Unique.CAIRS.Common.Schema.SwitchSyncProject.SyncRecordProcessingState.InProcess)
+    Private Sub GetOutOfSyncSubCount(ByVal cmdBldr As DAOHelper.DAOCommandBuilder, ByVal fieldName As String, ByVal recordState As DTO.Table.SwitchSyncProject.SwitchSyncRecordState)
+        Dim inSync As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Live)
+        Dim inProcess As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InProcess)
         Dim state As String = GetRecordValueFromEnum(recordState)
         cmdBldr.AddRawSQLText("SUM(CASE WHEN (Status IS NULL AND Processing_State <> " & inSync)
         cmdBldr.AddRawSQLText(" AND Processing_State <> " & inProcess)
@@ -161,11 +161,11 @@ Public Class ConfiguredSetDataSync
     ''' <summary>
     ''' Returns the enum's integer value as text for inlining into SQL.
     ''' </summary>
-    Private Function GetProcessValueFromEnum(ByVal processingState As Schema.SwitchSyncProject.SyncRecordProcessingState) As String
+    Private Function GetProcessValueFromEnum(ByVal processingState As DTO.Table.SwitchSyncProject.SyncRecordProcessingState) As String
         Return CType(processingState, Integer).ToString
     End Function
 
-    Private Function GetRecordValueFromEnum(ByVal processingState As Schema.SwitchSyncProject.SwitchSyncRecordState) As String
+    Private Function GetRecordValueFromEnum(ByVal processingState As DTO.Table.SwitchSyncProject.SwitchSyncRecordState) As String
         Return CType(processingState, Integer).ToString
     End Function
 
@@ -181,7 +181,7 @@ Public Class ConfiguredSetDataSync
         Cmd.AddRawSQLText("FROM " & tableName & " WHERE ")
         Cmd.AddSQLExpression(SwitchSyncCommonFields.Cairs_Project_GUID.ToString, "=", projectGuid, DbType.Guid)
         Cmd.AddRawSQLText(" AND ")
-        Cmd.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", Schema.SwitchSyncProject.SyncRecordProcessingState.InQueue, DbType.Int32)
+        Cmd.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InQueue, DbType.Int32)
         Dim dbCmd As System.Data.Common.DbCommand = Cmd.BuildDbCommand(True)
         Dim ProcessingRowCount As Integer = DAO.DB.ExecuteScalar(dbCmd)
         Return ProcessingRowCount > 0

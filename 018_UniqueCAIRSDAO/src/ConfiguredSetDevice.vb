@@ -6,7 +6,6 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.SetMain.Fields
 Imports Unique.CoreBase
 Imports Unique.Meta
-Imports Unique.CoreBase.ActionBase.IActionClass
 Imports Unique.CAIRS.WorkOrder.ModelStateInfo
 
 Public Class NewDirectoryLine

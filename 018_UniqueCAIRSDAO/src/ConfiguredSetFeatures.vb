@@ -15,8 +15,8 @@ Public Class ConfiguredSetFeatures
 
         Dim features As New Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures
         s.SourceSchema = features
-        s.PrimarySortField = features.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures.Fields.FeatureNumber)
-        s.ParentGuidFieldName = features.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures.Fields.ConfiguredSetGuid)
+        s.PrimarySortField = features.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures.Fields.Directory_Number)
+        s.ParentGuidFieldName = features.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures.Fields.GUID)
         s.Displays.List = Unique.CAIRS.Common.DisplayItems.ConfiguredSetFeatures.List
 
         Return s

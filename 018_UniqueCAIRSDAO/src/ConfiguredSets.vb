@@ -21,7 +21,7 @@ Public Class ConfiguredSets
 
         Dim cSets As New Common.Schema.View.ConfiguredSets
 
-        s.PrimarySortField = cSets.Fn(Common.Schema.View.ConfiguredSets.Fields.FeatureName)
+        s.PrimarySortField = cSets.Fn(Common.Schema.View.ConfiguredSets.Fields.Primary_Number)
         s.SourceSchema = cSets
         s.Actions.ListKey = Common.Actions.ActionsGeneric.ConfiguredSets.List
         s.Displays.List = Common.DisplayItems.ConfiguredSets.List

@@ -20,7 +20,7 @@ Public Class ConfiguredSetsButtonProperties
         Dim buttonSchema As New Common.Schema.View.ConfiguredSetButtonProperties
         s.SourceSchema = buttonSchema
         s.Displays.InsertUpdate = Unique.CAIRS.Common.DisplayItems.ConfiguredSetsButtonProperties.InsertUpdate
-        s.PrimaryKeyName = buttonSchema.FnSetButton(SetButton.Fields.SetButtonID)
+        s.PrimaryKeyName = buttonSchema.FnSetButton(Common.Schema.SetButton.Fields.SetButtonID)
         Return s
 
     End Function

@@ -16,7 +16,7 @@ Public Class ConfiguredSetsSwitchHunt
 		Dim viewSchema As New Schema.View.ConfiguredSetSwitchHuntGroup
 		' FN is called without the False argument used elsewhere, so this sort field takes FN's
 		' default form.
-		base.PrimarySortField = viewSchema.FN(Schema.View.ConfiguredSetSwitchHuntGroup.Fields.HuntGroupName)
+		base.PrimarySortField = viewSchema.FN(Schema.View.ConfiguredSetSwitchHuntGroup.Fields.Switch_Hunt_Group)
 		base.SourceSchema = viewSchema
 
 		base.Actions.ListKey = "ConfiguredSetsSwitchHunt.LIST"

@@ -137,7 +137,7 @@ Public Class ConnectionGroup
     Dim groupSchema As New Schema.ConnectionGroup
 
     'Get the table of connections to merge from
-    Dim mergeSearch As New Search.Group(Search.SearchOperator.AndOp)
+    Dim mergeSearch As New Search.Group(Search.SearchOperator.[AND])
     mergeSearch.AddItemToSearch(New Search.Item(groupSchema.Fn(Schema.ConnectionGroup.Fields.GUID, False), "=", connectionGroupGUIDToMerge, Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None))
     Dim connectionsToMerge As Data.DataTable = DoSelectWithoutDisplay(groupSchema.TableName, mergeSearch, False, Nothing, 0, "*", Nothing, False, False)
 
@@ -257,24 +257,24 @@ Public Class ConnectionGroup
               ' Cisco, AS5300. If none is set, the row carries only the PathCount.
               If alData.SetGUID <> Guid.Empty Then
                 'We have a set
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumber)) = alData.DirectoryNumber
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUID)) = alData.SetGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceType)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.DirectoryNumber
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.SetGUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set)
               ElseIf alData.SegmentGUID <> Guid.Empty Then
                 'We have a Circuit
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumber)) = alData.CircuitName
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUID)) = alData.SegmentGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceType)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Segment)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.CircuitName
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.SegmentGUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Segment)
               ElseIf alData.CiscoGUID <> Guid.Empty Then
                 'We have a Cisco
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumber)) = alData.DirectoryNumber
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUID)) = alData.CiscoGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceType)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.DirectoryNumber
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.CiscoGUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco)
               ElseIf alData.AS5300GUID <> Guid.Empty Then
                 'We have an AS5300
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumber)) = alData.DirectoryNumber
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUID)) = alData.AS5300GUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceType)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.DirectoryNumber
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.AS5300GUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300)
               End If
             End If
 
@@ -282,24 +282,24 @@ Public Class ConnectionGroup
               alData.CurrentRow = targetFillCriteria.Rows(z)
               If alData.SetGUID <> Guid.Empty Then
                 'We have a set
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumberMerge)) = alData.DirectoryNumber
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUIDMerge)) = alData.SetGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceTypeMerge)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.DirectoryNumber
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.SetGUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set)
               ElseIf alData.SegmentGUID <> Guid.Empty Then
                 'We have a Circuit
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumberMerge)) = alData.CircuitName
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUIDMerge)) = alData.SegmentGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceTypeMerge)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Segment)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.CircuitName
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.SegmentGUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Segment)
               ElseIf alData.CiscoGUID <> Guid.Empty Then
                 'We have a Cisco
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumberMerge)) = alData.DirectoryNumber
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUIDMerge)) = alData.CiscoGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceTypeMerge)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.DirectoryNumber
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.CiscoGUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco)
               ElseIf alData.AS5300GUID <> Guid.Empty Then
                 'We have an AS5300
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.DirectoryNumberMerge)) = alData.DirectoryNumber
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceGUIDMerge)) = alData.AS5300GUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.ServiceTypeMerge)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.DirectoryNumber
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.AS5300GUID
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300)
               End If
             End If
 
@@ -376,7 +376,7 @@ Public Class ConnectionGroup
       'Create the reference ConnectionGroupSiteAssoc and Orin Merge
       'If the incoming merge has multiple records, copy them to origin
       Dim cgsa As New Schema.ConnectionGroupSiteAssoc
-      Dim seekItem As New Search.Item(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.ConnectionGUID, False), "=", ConnectionMergeGroupGUID, Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+      Dim seekItem As New Search.Item(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.ConnectionGroupGUID, False), "=", ConnectionMergeGroupGUID, Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None)
       Dim connGroupOriginDT As Data.DataTable = MyBase.DoSelectWithoutDisplay(cgsa.TableName, seekItem, True, Nothing, 0, "*", Nothing, False)
 
       'Get the site from the connection group merge
@@ -393,7 +393,7 @@ Public Class ConnectionGroup
       'Fill the destination connection and destination site pair as a flag
       If ADOMod.IsDataTableWithRows(mergeGroupConnCellSiteGUIDDT) Then
         For Each rDR As Data.DataRow In mergeGroupConnCellSiteGUIDDT.Rows
-          mergeGroupConnCellSite.Add(rDR(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.CellSiteGUID, False)))
+          mergeGroupConnCellSite.Add(rDR(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.SiteGUID, False)))
         Next
       End If
 
@@ -402,20 +402,20 @@ Public Class ConnectionGroup
       'Replace the incoming ConnectionName GUID to the new one
       For Each ssdr As Data.DataRow In connGroupOriginDT.Rows
         'Check if existing pair exists, if so, delete
-        GroupGUIN = ssdr(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.CellSiteGUID, False))
+        GroupGUIN = ssdr(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.SiteGUID, False))
         'If the incoming merge pair is already copied to the receiving connection then just delete the row
         If mergeGroupConnCellSite.Contains(GroupGUIN) Then
           ssdr.Delete()
         Else
-          ssdr(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.ConnectionGUID, False)) = connectionGroupGUID
+          ssdr(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.ConnectionGroupGUID, False)) = connectionGroupGUID
           mergeGroupConnCellSite.Add(GroupGUIN)
         End If
       Next
       'Always try to make the origin member of the site, when creating it if none is found, if found already previous step ensured this happens
       If Not mergeGroupConnCellSite.Contains(connGroupMergeSiteGUID) Then
         Dim ir As Data.DataRow = connGroupOriginDT.NewRow
-        ir(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.ConnectionGUID, False)) = connectionGroupGUID
-        ir(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.CellSiteGUID, False)) = connGroupMergeSiteGUID
+        ir(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.ConnectionGroupGUID, False)) = connectionGroupGUID
+        ir(cgsa.Fn(Schema.ConnectionGroupSiteAssoc.Fields.SiteGUID, False)) = connGroupMergeSiteGUID
         connGroupOriginDT.Rows.Add(ir)
       End If
 

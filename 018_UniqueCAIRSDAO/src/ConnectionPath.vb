@@ -172,7 +172,7 @@ Public Class ConnectionPath
 										assignmentListData.DirectoryNumber = assignmentPath.AssignmentName
 										assignmentListData.Port = assignmentPath.Port
 
-									Case schAss.Fn(Schema.Assignment.Fields.Guid_SegmentGuid, False)
+									Case schAss.Fn(Schema.Assignment.Fields.SegmentGUID, False)
 										'get circuit data
 										bGetAndAdd = True
 										assignmentListData.CircuitName = assignmentPath.AssignmentName
@@ -410,8 +410,8 @@ Public Class ConnectionPath
 		Dim pathRangeRow As DataRow = dsMain.Tables(schViewPathRange.ViewName).Rows(0)
 		' Group and bounds come from the first row of the range view table.
 		Dim connectionGroupGuid As Guid = CType(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GroupGuid)), Guid)
-		Dim lowerBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.RangeStart)))
-		Dim upperBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.RangeEnd)))
+		Dim lowerBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.Start_Path)))
+		Dim upperBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.End_Path)))
 
 		Dim pathRangeDataSet As DataSet = Me.GetPathRangeToUpdate(p_modelState)
 		Dim pathRangeDataTable As DataTable = pathRangeDataSet.Tables(0)
@@ -476,8 +476,8 @@ Public Class ConnectionPath
 			'If the dataset contains the table for the path range, then we will need eo search for the criteria
 			If dsMain.Tables.Contains(schViewPathRange.ViewName) Then
 				Dim pathRangeRow As DataRow = dsMain.Tables(schViewPathRange.ViewName).Rows(0)
-				Dim lowerBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.RangeStart)))
-				Dim upperBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.RangeEnd)))
+				Dim lowerBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.Start_Path)))
+				Dim upperBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.End_Path)))
 
 				' Both bounds are inclusive and are added to the caller's search group, which
 				' is changed in place.
@@ -531,7 +531,7 @@ Public Class ConnectionPath
 		Dim insertModelState As New ModelState("ConnectionPath.INSERT")
 		Dim schPath As New Schema.ConnectionPath
 		Dim dSInsert As New DataSet
-		Dim dtInsert As DataTable = Utility.GetDataTableFromSchema(schPath, False, False)
+		Dim dtInsert As DataTable = Schema.Utility.GetDataTableFromSchema(schPath, False, False)
 		dSInsert.Tables.Add(dtInsert)
 		insertModelState.HashTable("DataSet") = dSInsert
 

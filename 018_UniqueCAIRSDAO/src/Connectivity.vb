@@ -194,7 +194,7 @@ Friend Class Connectivity
     ''' </summary>
     Friend Shared Function GetAssignmentGuidByRecordGuid(ByVal recordGuid As Guid, ByVal fnRecordGuid As String) As Guid
 
-        Using dao As New DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.Assignment.DTOBasic)
+        Using dao As New Root.DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.Assignment.DTOBasic)
             dao.SearchGuidFieldName = fnRecordGuid
             Dim linkDTO As DTO.Table.Assignment.DTOBasic = dao.ForceLoadFirst(recordGuid)
             Return linkDTO.GUID
@@ -1865,7 +1865,7 @@ Friend Class Connectivity
 
     Private Function TryLoadTerminalDTO(ByVal terminalGuid As Guid) As DTO.Table.Terminal.DTOBasic
 
-        Using dao As New DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.Terminal.DTOBasic)
+        Using dao As New Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.Terminal.DTOBasic)
 
             Dim dto As DTO.Table.Terminal.DTOBasic = dao.TryLoadDataByGuid(terminalGuid)
             Return dto
@@ -1887,7 +1887,7 @@ Friend Class Connectivity
 
     Private Function TryLoadBuildingDTO(ByVal buildingGuid As Guid) As DTO.Table.Building.DTOBasic
 
-        Using dao As New DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.Building.DTOBasic)
+        Using dao As New Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.Building.DTOBasic)
 
             Dim dto As DTO.Table.Building.DTOBasic = dao.TryLoadDataByGuid(buildingGuid)
             Return dto
@@ -2005,9 +2005,9 @@ Friend Class Connectivity
 
         Using conn As IConnectionManager = DAOFactory.CreateGeneralConnectionManager(ConnectionInitializationBehavior.OpenWithTransaction, Nothing)
 
-            Using cmdUpdate As New DAOCore.DAODataCommand.StandardUpdate(Of DTO.Table.CrossConnect.DTOBasic)(conn)
-                Using cmdInsertJack As New DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossJack.DTOBasic)(conn)
-                    Using cmdDeleteJack As New DAOCore.DAODataCommand.StandardDelete(Of DTO.Table.CrossJack.DTOBasic)(conn)
+            Using cmdUpdate As New Root.DAOCore.DAODataCommand.StandardUpdate(Of DTO.Table.CrossConnect.DTOBasic)(conn)
+                Using cmdInsertJack As New Root.DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossJack.DTOBasic)(conn)
+                    Using cmdDeleteJack As New Root.DAOCore.DAODataCommand.StandardDelete(Of DTO.Table.CrossJack.DTOBasic)(conn)
 
                         For Each dtoChange As DTO.View.Connectivity.DTOBasic In lstDTOChanges
 
@@ -2048,7 +2048,7 @@ Friend Class Connectivity
     ''' Nothing is deleted when the original row had no jack. A failed delete is rethrown as a
     ''' UniqueException that names the jack, floor and room.
     ''' </summary>
-    Private Sub DoDeleteJack(ByVal originalDTO As DTO.View.Connectivity.DTOBasic, ByVal cmdDeleteJack As DAOCore.DAODataCommand.StandardDelete(Of DTO.Table.CrossJack.DTOBasic))
+    Private Sub DoDeleteJack(ByVal originalDTO As DTO.View.Connectivity.DTOBasic, ByVal cmdDeleteJack As Root.DAOCore.DAODataCommand.StandardDelete(Of DTO.Table.CrossJack.DTOBasic))
 
         'Only Delete a Jack if it is in the original and something was entered
         If String.IsNullOrEmpty(originalDTO.Jack) = True Then
@@ -2127,8 +2127,8 @@ Friend Class Connectivity
 
         Using conn As IConnectionManager = DAOFactory.CreateGeneralConnectionManager(ConnectionInitializationBehavior.OpenWithTransaction, Nothing)
 
-            Using cmdInsertCross As New DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossConnect.DTOBasic)(conn)
-                Using cmdInsertJack As New DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossJack.DTOBasic)(conn)
+            Using cmdInsertCross As New Root.DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossConnect.DTOBasic)(conn)
+                Using cmdInsertJack As New Root.DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossJack.DTOBasic)(conn)
 
                     For Each dtoCross As DTO.View.Connectivity.DTOBasic In lstDTO
 
@@ -2156,7 +2156,7 @@ Friend Class Connectivity
     ''' without jacks never fail here. Insert failures are rethrown as a UniqueException that names
     ''' the jack, floor and room.
     ''' </summary>
-    Private Sub DoInsertJack(ByVal viewDTO As DTO.View.Connectivity.DTOBasic, ByVal cmdJack As DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossJack.DTOBasic))
+    Private Sub DoInsertJack(ByVal viewDTO As DTO.View.Connectivity.DTOBasic, ByVal cmdJack As Root.DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.CrossJack.DTOBasic))
 
         'If no jack nothing to do
         If String.IsNullOrEmpty(viewDTO.Jack) = True Then
@@ -2287,17 +2287,17 @@ Friend Class Connectivity
                     connNetDev.GUID = Guid.NewGuid
                     connNetDev.CrossConnectGUID = connDTO.GUID
                     connNetDev.NetworkDevicePortGUID = netPortGuid.Value
-                    DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossNetworkDevicePort.DTOBasic).Insert(connNetDev)
+                    Root.DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossNetworkDevicePort.DTOBasic).Insert(connNetDev)
                 Else
                     If connNetDev.NetworkDevicePortGUID <> netPortGuid.Value Then
                         connNetDev.NetworkDevicePortGUID = netPortGuid.Value
-                        DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossNetworkDevicePort.DTOBasic).Update(connNetDev)
+                        Root.DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossNetworkDevicePort.DTOBasic).Update(connNetDev)
                     End If
                 End If
 
             Else
                 If connNetDev IsNot Nothing Then
-                    Using cmdDelete As New DAOCore.DAODataCommand.StandardDeleteSingle(Of DTO.Table.CrossNetworkDevicePort.DTOBasic)
+                    Using cmdDelete As New Root.DAOCore.DAODataCommand.StandardDeleteSingle(Of DTO.Table.CrossNetworkDevicePort.DTOBasic)
                         cmdDelete.Delete(connNetDev.GUID)
                     End Using
                 End If
@@ -2311,9 +2311,9 @@ Friend Class Connectivity
                 ' A deleted network on dedicated plant keeps its CrossConnect row but loses its
                 ' assignment. The assignment itself is marked deleted in every case.
                 If connView.DedicatedPlant <> DTO.Table.CrossConnect.DedicatedPlant.Neither Then
-                    Dim mainCross As DTO.Table.CrossConnect.DTOBasic = DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.CrossConnect.DTOBasic).Single(connView.GUID)
+                    Dim mainCross As DTO.Table.CrossConnect.DTOBasic = Root.DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.CrossConnect.DTOBasic).Single(connView.GUID)
                     mainCross.AssignmentGUID = Nothing
-                    DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossConnect.DTOBasic).Update(mainCross)
+                    Root.DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossConnect.DTOBasic).Update(mainCross)
                 End If
 
             End If
@@ -2330,7 +2330,7 @@ Friend Class Connectivity
     ''' closed in Finally. Every failure, including the EmptyConnectivityDeleted signal, is passed
     ''' to DoUpdate_ThrowPathInUseError, which may replace it with a path-in-use message.
     ''' </summary>
-    Friend Sub DoUpdate(ByVal p_modelState As Utilities.ModelState, ByVal p_userPrivs As Common.Privileges, ByVal alsoUpdateDetails As Boolean, Optional ByVal deleteIfNotDedicated As Boolean = True)
+    Friend Overloads Sub DoUpdate(ByVal p_modelState As Utilities.ModelState, ByVal p_userPrivs As Common.Privileges, ByVal alsoUpdateDetails As Boolean, Optional ByVal deleteIfNotDedicated As Boolean = True)
 
         m_UserPrivs = p_userPrivs
 

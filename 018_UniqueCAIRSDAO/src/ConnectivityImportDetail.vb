@@ -40,8 +40,8 @@ Friend Class ConnectivityImportDetail
         _Settings.SourceSchema = New CrossImportDetail
 
         With New Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList
-            _Settings.PrimarySortField = .Fn(ConnectivityImportDetailList.Fields.Status)
-            _Settings.SecondarySortField = .Fn(ConnectivityImportDetailList.Fields.Cable) & "," & .Fn(ConnectivityImportDetailList.Fields.Terminal) & "," & .Fn(ConnectivityImportDetailList.Fields.Pair)
+            _Settings.PrimarySortField = .Fn(ConnectivityImportDetailList.Fields.Import_Status)
+            _Settings.SecondarySortField = .Fn(ConnectivityImportDetailList.Fields.Cable) & "," & .Fn(ConnectivityImportDetailList.Fields.Terminal_Name) & "," & .Fn(ConnectivityImportDetailList.Fields.Pair)
         End With
 
         _Settings.Displays.InsertUpdate = "ConnectivityImportDetail.InsertUpdate"
@@ -63,7 +63,7 @@ Friend Class ConnectivityImportDetail
 
     Private Sub DoListByConnectivity(ByVal p_modelState As ModelState)
         Dim _schConnectivityImportDetail As New Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail
-        DoList(p_modelState, "ConnectivityImportDetail.List.ByConnectivity", _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.SiteName) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.CableANSIName))
+        DoList(p_modelState, "ConnectivityImportDetail.List.ByConnectivity", _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross_Site), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.SiteName) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.CableANSIName))
     End Sub
 
     Protected Overrides Sub DoSummaryList(ByVal p_modelState As Utilities.ModelState)
@@ -78,7 +78,7 @@ Friend Class ConnectivityImportDetail
         Dim _sch As New ConnectivityImportDetailList
 
         'Pagination drop downs
-        If (_dt.Columns.Contains(_sch.Fn(ConnectivityImportDetailList.Fields.Status_SortOrder))) Then
+        If (_dt.Columns.Contains(_sch.Fn(ConnectivityImportDetailList.Fields.Import_Status))) Then
             ' Drop downs are built only when the summary result carries the status sort order
             ' column, which DoSummaryList_GroupByFields below adds to the grouping.
             Dim _dropDowns As New DropDowns(_ds, _dt, m_UserPrivs, p_modelState)
@@ -90,7 +90,7 @@ Friend Class ConnectivityImportDetail
         Dim _GroupBy As String = MyBase.DoSummaryList_GroupByFields(p_modelState, displayKey)
 
         Dim _sch As New ConnectivityImportDetailList
-        Dim _Status_SortOrder As String = _sch.Fn(ConnectivityImportDetailList.Fields.Status_SortOrder)
+        Dim _Status_SortOrder As String = _sch.Fn(ConnectivityImportDetailList.Fields.Import_Status)
         ' Appended only when absent, so the column is never grouped twice. Contains is a
         ' substring test over the whole group-by text, so any existing text holding the name
         ' counts as present.

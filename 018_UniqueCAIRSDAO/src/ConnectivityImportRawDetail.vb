@@ -47,8 +47,8 @@ Friend Class ConnectivityImportRawDetail
 
         With New Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail
             ' Lists sort by import status first, then by cable ANSI name, terminal and pair.
-            _Settings.PrimarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.ImportStatus)
-            _Settings.SecondarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.CableANSIName) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Terminal) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Pair)
+            _Settings.PrimarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Import_Status)
+            _Settings.SecondarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.CableANSIName) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Terminal_Name) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Pair)
         End With
 
         _Settings.Displays.InsertUpdate = "ConnectivityImportRawDetail.InsertUpdate"
@@ -73,7 +73,7 @@ Friend Class ConnectivityImportRawDetail
         Dim _schConnectivityImportDetail As New Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail
         ' Uses the default list display, filtered on Cross and ordered by cross connect, site
         ' name and notes.
-        DoList(p_modelState, m_settings.Displays.List, _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.SiteName) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Notes))
+        DoList(p_modelState, m_settings.Displays.List, _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross_Site), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.SiteName) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Import_Notes))
     End Sub
 
     Protected Overrides Sub DoSummaryList(ByVal p_modelState As Utilities.ModelState)
@@ -119,11 +119,11 @@ Friend Class ConnectivityImportRawDetail
         m_UserPrivs = p_userPrivs
 
         Using _serviceLogHelper As New ServiceLogHelper(p_modelState, Nothing, True)
-            _serviceLogHelper.UpdateMessage("Translating Raw Data...", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            _serviceLogHelper.UpdateMessage("Translating Raw Data...", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             TranslateRawData(p_modelState, _serviceLogHelper)
-            _serviceLogHelper.UpdateMessage("Translating Processed Data...", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            _serviceLogHelper.UpdateMessage("Translating Processed Data...", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             ConnectivityImportHelper.TranslateProcessedData(p_modelState, _serviceLogHelper)
-            _serviceLogHelper.UpdateMessage("", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            _serviceLogHelper.UpdateMessage("", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
         End Using
     End Sub
 
@@ -236,7 +236,7 @@ Friend Class ConnectivityImportRawDetail
 
         If _isMarkedLast = True Then
             For Each _drRawData As DataRow In _dtRawData.Rows
-                _drRawData.Item(_positionHandled) = CrossImportRawDetail.ImportStatus.HasBeenImported
+                _drRawData.Item(_positionHandled) = DTO.Table.CrossImportRawDetail.ImportStatus.HasBeenImported
                 _drRawData.Item(_positionNotes) = DBNull.Value
             Next
         Else
@@ -262,15 +262,15 @@ Friend Class ConnectivityImportRawDetail
                 If _guidValues.HasFailed = True Then Exit For
             Next
 
-            Dim _statusStruct As CrossImportRawDetail.ImportStatus
+            Dim _statusStruct As DTO.Table.CrossImportRawDetail.ImportStatus
             ' The table has at least one row here, so _guidValues holds the last row's result
             ' rather than the initial empty instance.
             If _guidValues.HasFailed = False Then
                 ' Processed rows are written only when every row of the group succeeded.
                 MyBase.DoUpdateWithoutDisplay(_dtProcessed, Nothing)
-                _statusStruct = CrossImportRawDetail.ImportStatus.HasBeenImported
+                _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.HasBeenImported
             ElseIf _guidValues.HasFailed = True Then
-                _statusStruct = CrossImportRawDetail.ImportStatus.FailedToImport
+                _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.FailedToImport
             End If
 
             For Each _drInfo As DataRow In _dtRawData.Rows()
@@ -278,7 +278,7 @@ Friend Class ConnectivityImportRawDetail
                 ' The failing row keeps the note written by the lookup or by row creation.
                 ' Other rows get the group note only when their Notes is null, so older notes
                 ' are kept. On success, existing notes are left as they are.
-                If _statusStruct = CrossImportRawDetail.ImportStatus.FailedToImport AndAlso _
+                If _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.FailedToImport AndAlso _
                     _drInfo.Item(_positionNotes) Is DBNull.Value Then
                     _drInfo.Item(_positionNotes) = "Failed because one of the record in this cross connect group failed."
                 End If
@@ -353,9 +353,9 @@ Friend Class ConnectivityImportRawDetail
             If _strError = String.Empty Then
                 Dim _buildingSearch As New Unique.Utilities.Search.Group(SearchOperator.[And])
                 With _buildingSearch
-                    .AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.Building.Fields.Building.ToString, "=", _strBuilding, DbType.String, "", SimpleSqlFunctionType.None))
+                    .AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.Building.Fields.Building_Name.ToString, "=", _strBuilding, DbType.String, "", SimpleSqlFunctionType.None))
                     ' Building names are matched only within the raw row's site.
-                    .AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.Building.Fields.Site.ToString, "=", _importSiteGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
+                    .AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.Building.Fields.SiteGUID.ToString, "=", _importSiteGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
                     _results.GuidBuilding = GuidHelper.ObjectToGuid(ExecuteScalarBySearch(helperDAO, "Building", Unique.CAIRS.Common.Schema.Building.Fields.ID.ToString, _
                                                               _buildingSearch, False, False))
                     If _results.GuidBuilding = Guid.Empty Then _strError = "Building " & _strBuilding & " was not found."

@@ -113,7 +113,7 @@ Public Class CtrlNumBillingAssociation
       .AddRawSQLText(", ")
       .AddRawSQLText(m_schTCO.Fn(Schema.TCOMain.Fields.ControlNumber))
       .AddRawSQLText(", ")
-      .AddRawSQLText(m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.BACGuid))
+      .AddRawSQLText(m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.AcctGuid))
       .AddRawSQLText(", ")
       .AddRawSQLText(m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.AcctNum))
       .AddRawSQLText(", ")
@@ -159,7 +159,7 @@ Public Class CtrlNumBillingAssociation
       .AddRawSQLText("SELECT top 1 * FROM ")
       .AddRawSQLText(m_schACL.ViewName)
       .AddRawSQLText(" WHERE ")
-      .AddSQLExpression(m_schACL.Fn(Schema.View.AccountConsolidatedList.Fields.TicketTCOGuid), " = ", TCOGuid, DbType.Guid)
+      .AddSQLExpression(m_schACL.Fn(Schema.View.AccountConsolidatedList.Fields.TCOGuid), " = ", TCOGuid, DbType.Guid)
       .AddRawSQLText(" AND ")
       .AddRawSQLText(m_schACL.Fn(Schema.View.AccountConsolidatedList.Fields.RuleHierarchy))
       .AddRawSQLText(" = (SELECT MIN(")
@@ -167,7 +167,7 @@ Public Class CtrlNumBillingAssociation
       .AddRawSQLText(") FROM ")
       .AddRawSQLText(m_schACL.ViewName)
       .AddRawSQLText(" WHERE ")
-      .AddSQLExpression(m_schACL.Fn(Schema.View.AccountConsolidatedList.Fields.TicketTCOGuid), " = ", TCOGuid, DbType.Guid)
+      .AddSQLExpression(m_schACL.Fn(Schema.View.AccountConsolidatedList.Fields.TCOGuid), " = ", TCOGuid, DbType.Guid)
       .AddRawSQLText(")")
       m_dbCmd = .BuildDbCommand
     End With

@@ -21,7 +21,7 @@ Public Class CustomDropdown
     Private Shared Function Settings() As DAOBaseHelper
         Dim lSettings As New DAOBaseHelper("Custom Dropdowns")
         ' Value rows are grouped under their parent dropdown through this field.
-        lSettings.ParentGuidFieldName = CustomDropdownFieldValues.Fields.CustomDropdownFieldGUID.ToString
+        lSettings.ParentGuidFieldName = CustomDropdownFieldValues.Fields.CustomDropdownMainGUID.ToString
         lSettings.SourceSchema = New CustomDropdownFieldValues
 
         lSettings.Actions.SelectKey = "CustomDropdown.SELECT"
@@ -63,7 +63,7 @@ Public Class CustomDropdown
 
         Dim sql As New DAOHelper
 
-        Dim lSchema As New FieldCustomization
+        Dim lSchema As New Schema.FieldCustomization
         Dim lConn As System.Data.Common.DbConnection = DAO.DB.CreateConnection
         Dim sqlCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(DAO)
 
@@ -99,7 +99,7 @@ Public Class CustomDropdown
         Dim sqlCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sql)
         sqlCommand.AddRawSQLText("SELECT * FROM " & lSchema.TableName)
         sqlCommand.AddRawSQLText(" WHERE ")
-        sqlCommand.AddSQLExpression(lSchema.Fn(CustomDropdownFieldValues.Fields.CustomDropdownFieldGUID), "=", DropdownGUID, DbType.Guid)
+        sqlCommand.AddSQLExpression(lSchema.Fn(CustomDropdownFieldValues.Fields.CustomDropdownMainGUID), "=", DropdownGUID, DbType.Guid)
         sqlCommand.AddRawSQLText(" ORDER BY " & lSchema.Fn(CustomDropdownFieldValues.Fields.FieldName))
 
         ds = daoH.DB.ExecuteDataSet(sqlCommand.BuildDbCommand)
@@ -119,15 +119,15 @@ Public Class CustomDropdown
 
         ' ValueKEY and DataVALUE both come from FieldValue, so the stored value serves as both
         ' the key and the shown text.
-        bSelect.AddRawSQLText("SELECT " & CustomDropdownFieldValues.Fields.FieldValue.ToString & " as ValueKEY, ")
-        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.FieldValue.ToString & " as DataVALUE," & CustomDropdownFieldValues.Fields.FieldDescription.ToString)
+        bSelect.AddRawSQLText("SELECT " & CustomDropdownFieldValues.Fields.Value.ToString & " as ValueKEY, ")
+        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.Value.ToString & " as DataVALUE," & CustomDropdownFieldValues.Fields.FieldDescription.ToString)
         bSelect.AddRawSQLText(" FROM CustomDropdownFieldValues")
         bSelect.AddRawSQLText(" WHERE ")
-        bSelect.AddSQLExpression(CustomDropdownFieldValues.Fields.CustomDropdownFieldGUID.ToString, "=", dropdownGuid, DbType.Guid)
+        bSelect.AddSQLExpression(CustomDropdownFieldValues.Fields.CustomDropdownMainGUID.ToString, "=", dropdownGuid, DbType.Guid)
         bSelect.AddRawSQLText(" ORDER BY ")
         bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.FieldName.ToString)
         bSelect.AddCommaToSQLText()
-        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.FieldValue.ToString)
+        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.Value.ToString)
 
         Using lCmdSelect As DbCommand = bSelect.BuildDbCommand
 
@@ -157,7 +157,7 @@ Public Class CustomDropdown
         sql.AddRawSQLText(schema.TableName)
 
         Dim lookupGroup As New Search.Group
-        lookupGroup.AddItemToSearch(New Search.Item(schema.Fn(CustomDropdownField.Fields.FieldName), "=", fieldName, DbType.String))
+        lookupGroup.AddItemToSearch(New Search.Item(schema.Fn(CustomDropdownField.Fields.Field_Name), "=", fieldName, DbType.String))
 
         sql.AddWhereClauseFromSearchGroup(lookupGroup)
 
@@ -175,7 +175,7 @@ Public Class CustomDropdown
             'lets add a dummy entry that contains just the fieldname and any existing dropdown values will stay the same
             row = table.NewRow
             row(schema.Fn(CustomDropdownField.Fields.CustomDropdownFieldGUID)) = Guid.NewGuid
-            row(schema.Fn(CustomDropdownField.Fields.FieldName)) = fieldName
+            row(schema.Fn(CustomDropdownField.Fields.Field_Name)) = fieldName
             table.Rows.Add(row)
             ' Zero rows written means the new GUID was never stored, so throwing here stops
             ' callers from using it.

@@ -55,8 +55,8 @@ Public Class CustomerCodeRelatedAccount
         Dim ds As DataSet = p_modelState.HashTable("DataSet")
         Dim dt As DataTable = ds.Tables(0)
         ' The columns show as date strings without the time part.
-        Display.Properties.ColumnDataFormat(dt.Columns(CustomerCodeAccountAssoc.Fields.EffectiveDate.ToString())) = Binding.ADONet.Properties.DataFormat.DateString
-        Display.Properties.ColumnDataFormat(dt.Columns(CustomerCodeAccountAssoc.Fields.EndDate.ToString())) = Binding.ADONet.Properties.DataFormat.DateString
+        Display.Properties.ColumnDataFormat(dt.Columns(CustomerCodeAccountAssoc.Fields.Billing_Start_Date.ToString())) = Binding.ADONet.Properties.DataFormat.DateOnly
+        Display.Properties.ColumnDataFormat(dt.Columns(CustomerCodeAccountAssoc.Fields.Billing_End_Date.ToString())) = Binding.ADONet.Properties.DataFormat.DateOnly
     End Sub
 
 End Class

@@ -114,8 +114,8 @@ Public Class CustomerCodeRelatedNumber
     Private Sub SetDateFormatAfterLoad(ByVal p_modelState As Utilities.ModelState)
         Dim ds As DataSet = p_modelState.HashTable("DataSet")
         Dim dt As DataTable = ds.Tables(0)
-        Display.Properties.ColumnDataFormat(dt.Columns(Schema.CustomerCodeBilledAssignmentAssoc.Fields.BillingStartDate.ToString)) = Binding.ADONet.Properties.DataFormat.DateTimeToDate
-        Display.Properties.ColumnDataFormat(dt.Columns(Schema.CustomerCodeBilledAssignmentAssoc.Fields.BillingEndDate.ToString)) = Binding.ADONet.Properties.DataFormat.DateTimeToDate
+        Display.Properties.ColumnDataFormat(dt.Columns(Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date.ToString)) = Binding.ADONet.Properties.DataFormat.DateOnly
+        Display.Properties.ColumnDataFormat(dt.Columns(Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date.ToString)) = Binding.ADONet.Properties.DataFormat.DateOnly
         ' Marks the loaded rows Unchanged. Otherwise rows still in the Added state would later be
         ' indexed as inserts by UpdateArgs and written again.
         ds.AcceptChanges()
@@ -212,7 +212,7 @@ Public Class CustomerCodeRelatedNumber
             Dim lstLoaded As List(Of DTOType) = Nothing
             Dim dictAllResults As New Dictionary(Of Guid, List(Of DTOType))
 
-            Using command As New DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTOType)
+            Using command As New Root.DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTOType)
                 command.SearchGuidFieldName = schema.FnBilledAssignmentGUID(False)
                 For Each newValue As DTOType In lstNewValues
                     ' Each parent is loaded once. Further modified rows for the same parent are
@@ -278,7 +278,7 @@ Public Class CustomerCodeRelatedNumber
             ' The update command is opened only when there is something to update. Updates run
             ' before inserts and deletes.
             If args.LstUpdate.Any OrElse args.DictModified.Any() Then
-                Using cmd As New DAOCore.DAODataCommand.StandardUpdate(Of DTOType)
+                Using cmd As New Root.DAOCore.DAODataCommand.StandardUpdate(Of DTOType)
                     For Each dtoData As DTOType In args.LstUpdate
                         cmd.Update(dtoData)
                     Next
@@ -289,7 +289,7 @@ Public Class CustomerCodeRelatedNumber
             End If
 
             If args.DictInserted.Any Then
-                Using cmd As New DAOCore.DAODataCommand.StandardInsert(Of DTOType)
+                Using cmd As New Root.DAOCore.DAODataCommand.StandardInsert(Of DTOType)
                     For Each kvp As KeyValuePair(Of Guid, DTOType) In args.DictInserted
                         cmd.Insert(kvp.Value)
                     Next
@@ -297,7 +297,7 @@ Public Class CustomerCodeRelatedNumber
             End If
 
             If args.DictDeleted.Any Then
-                Using cmd As New DAOCore.DAODataCommand.StandardDeleteSingle(Of DTOType)
+                Using cmd As New Root.DAOCore.DAODataCommand.StandardDeleteSingle(Of DTOType)
                     For Each kvp As KeyValuePair(Of Guid, DTOType) In args.DictDeleted
                         ' Deletes by GUID taken from the Original row version.
                         cmd.Delete(DirectCast(kvp.Value, Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc.DTOBasic).GUID)
@@ -315,16 +315,16 @@ Public Class CustomerCodeRelatedNumber
             If args.DictInserted.Any = False Then Return
 
             Dim schema As SCHType = New SCHType()
-            Dim sdInfo As DAOCore.DAODataCommand.ArgsBaseQueryInfo = DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
-            sdInfo.OrderByDefaultList.Add(New DAOCore.DAODataCommand.SortItem(schema.FnBillingStartDate(False), DAOCore.DAODataCommand.SortItem.SortDirection.Ascending))
-            sdInfo.OrderByDefaultList.Add(New DAOCore.DAODataCommand.SortItem(schema.FnBillingEndDate(False), DAOCore.DAODataCommand.SortItem.SortDirection.Ascending))
+            Dim sdInfo As Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo = Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
+            sdInfo.OrderByDefaultList.Add(New Root.DAOCore.DAODataCommand.SortItem(schema.FnBillingStartDate(False), Root.DAOCore.DAODataCommand.SortItem.SortDirection.Ascending))
+            sdInfo.OrderByDefaultList.Add(New Root.DAOCore.DAODataCommand.SortItem(schema.FnBillingEndDate(False), Root.DAOCore.DAODataCommand.SortItem.SortDirection.Ascending))
             ' Starts as Guid.Empty. The Nothing check on lstRelated forces the first load even
             ' when the parent GUID is empty.
             Dim guidTest As Guid
             Dim lstRelated As List(Of DTOType) = Nothing
 
             'View existing X records
-            Using cmd As New DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTOType)
+            Using cmd As New Root.DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTOType)
                 cmd.SearchGuidFieldName = schema.FnBilledAssignmentGUID(False)
                 For Each kvp As KeyValuePair(Of Guid, DTOType) In args.DictInserted
                     Dim dtoInsert As DTOType = kvp.Value
@@ -440,8 +440,8 @@ Public Class CustomerCodeRelatedNumber
         ''' be built.
         ''' </summary>
         Private Function ResolveBilledAssignment(ByVal billedAssnGuid As Guid) As Unique.DTO.Table.BilledAssignment.DTOBasic
-            Dim daoManager As DAOCore.IDAOManager = DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing)
-            Dim billedAssn As Unique.DTO.Table.BilledAssignment.DTOBasic = DirectCast(daoManager, DAOCore.IExecutionProvider).ExecutionManager.TryLoadByGUID(Of Unique.DTO.Table.BilledAssignment.DTOBasic)(billedAssnGuid)
+            Dim daoManager As Root.DAOCore.IDAOManager = Root.DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing)
+            Dim billedAssn As Unique.DTO.Table.BilledAssignment.DTOBasic = DirectCast(daoManager, Root.DAOCore.IExecutionProvider).ExecutionManager.TryLoadByGUID(Of Unique.DTO.Table.BilledAssignment.DTOBasic)(billedAssnGuid)
             If billedAssn Is Nothing Then
                 billedAssn = New Unique.DTO.Table.BilledAssignment.DTOBasic()
                 billedAssn.ItemNumberorName = "(Unknown)"

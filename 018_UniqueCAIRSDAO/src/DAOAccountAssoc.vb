@@ -63,7 +63,7 @@ Public Class DAOAccountAssoc
         Dim acctDataCol As Data.DataColumn = dtAssoc.Columns(schAssoc.AccountGuidFieldName)
         acctDataCol.Caption = Utilities.StringManip.RemoveUnderscoresFromText(schBillingAccount.FnData)
         Properties.ColumnVisible(dtAssoc.Columns(schAssoc.RecordGuidFieldName), True) = False
-        Dim ddTableName As String = DropDownTableName(schAssoc.AccountGuidFieldName)
+        Dim ddTableName As String = Common.Display.Properties.DropDownTableName(schAssoc.AccountGuidFieldName)
         ' If the dropdown table is already present, the query and the dropdown flags at the
         ' end are skipped. The caption and hidden column above have already been applied.
         If dsData.Tables.Contains(ddTableName) Then
@@ -99,7 +99,7 @@ Public Class DAOAccountAssoc
         cmd.AddSQLExpression(fnStatus, "<>", CByte(2), DbType.Byte)
         cmd.AddOrClause()
         ' Accounts with no status row come back null from the left join and are kept.
-        cmd.AddSQLNullExpression(fnStatus)
+        cmd.AddSQLNullExpression(fnStatus, "IS")
         cmd.AddRawSQLText(")")
         cmd.AddAndClause()
         'override the bit switch because inactive billing accounts are getting left associations for some reason

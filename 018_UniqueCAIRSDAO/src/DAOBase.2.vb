@@ -46,7 +46,7 @@ Partial Public Class DAOBase
         If SystemSettings.Use_Wopr And Me.m_settings.RelatedCairsTable <> "" And Me.m_settings.SelectedOption = DAOBaseHelper.Options.GoToSwitch Then
             DoInsertBegin_CheckForCorrectSwitchInput(p_modelstate)
             Dim switchGUID As Guid = p_modelstate.HashTable("SwitchGUID")
-            Dim switchScriptRowState As SwitchScriptTableAssoc.DataRowState = p_modelstate.HashTable("SwitchScriptDataRowState")
+            Dim switchScriptRowState As Schema.SwitchScriptTableAssoc.DataRowState = p_modelstate.HashTable("SwitchScriptDataRowState")
 
             Dim dsSwitchRequestData As DataSet = p_modelstate.HashTable("DataSet")
 

@@ -25,7 +25,7 @@ Partial Public Class DAOBase
 
     Private m_transaction As System.Data.Common.DbTransaction = Nothing
     Private m_connection As System.Data.Common.DbConnection = Nothing
-    Private schAssnBill As New BilledAssignment
+    Private schAssnBill As New Schema.BilledAssignment
 
     Public Sub TrackChangesIfNeeded(p_modelState As ModelState)
         If m_settings.ShouldTrackDataChanges = False AndAlso String.IsNullOrEmpty(m_settings.TrackChangesPrimaryField) Then Exit Sub
@@ -180,7 +180,7 @@ Partial Public Class DAOBase
         Dim assignmentRecordGuid As Guid
 
         If Me.m_settings.AssignmentGUIDFieldName <> String.Empty Then
-            assignmentRecordGuid = ExecuteScalarByRecord(("Assignment"), Assignment.Fields.GUID.ToString, recordGuid, m_settings.AssignmentGUIDFieldName)
+            assignmentRecordGuid = ExecuteScalarByRecord(("Assignment"), Schema.Assignment.Fields.GUID.ToString, recordGuid, m_settings.AssignmentGUIDFieldName)
         End If
 
         Return assignmentRecordGuid
@@ -356,15 +356,15 @@ Partial Public Class DAOBase
 
                 Dim DedicatedPlantID As DTO.Table.CrossConnect.DedicatedPlant = IsThisDedicatedPlant(assignmentGuid, daoHelper)
 
-                If DedicatedPlantID = DTO.Table.CrossConnect.DedicatedPlant.DP Then
+                If DedicatedPlantID = DTO.Table.CrossConnect.DedicatedPlant.Dedicated_Without_Port Then
 
                     If DoNullifyCrossConnectRecord(assignmentGuid, daoHelper, transaction) = False Then Return False
 
-                ElseIf DedicatedPlantID = DTO.Table.CrossConnect.DedicatedPlant.Both Then
+                ElseIf DedicatedPlantID = DTO.Table.CrossConnect.DedicatedPlant.Dedicated_With_Port Then
 
                     If DoNullifyCrossConnectRecord(assignmentGuid, daoHelper, transaction, True) = False Then Return False
 
-                ElseIf DedicatedPlantID = DTO.Table.CrossConnect.DedicatedPlant.NA Then
+                ElseIf DedicatedPlantID = DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated Then
 
                     If DoDeleteCrossConnects(assignmentGuid, daoHelper, transaction) = False Then Return False
 
@@ -397,7 +397,7 @@ Partial Public Class DAOBase
         End If
 
         'return a "NA" status if there are no records in the cross connect table
-        Return DTO.Table.CrossConnect.DedicatedPlant.NA
+        Return DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated
 
     End Function
     Protected Function DoDeleteCrossConnects(assignmentGUID As Guid, daoHelper As DAOHelper, dbtran As System.Data.Common.DbTransaction) As Boolean
@@ -516,7 +516,7 @@ Partial Public Class DAOBase
     Protected Sub DoDeleteAssignmentRecord_BilledAssignment(deleteRecordGUID As Guid, daoHelper As DAOHelper, Optional transaction As System.Data.Common.DbTransaction = Nothing)
         Dim schAssnAssoc As IClsBilledAssignmentAssociationSchema = Me.m_settings.BilledAssignmentAssocSchema
         If schAssnAssoc Is Nothing Then Exit Sub
-        Dim schBillAssn As New BilledAssignment
+        Dim schBillAssn As New Schema.BilledAssignment
 
         Dim cmdSelBillAssn As System.Data.Common.DbCommand = Me.BilledAssignmentSelectByRelatedGuidCommand(daoHelper, deleteRecordGUID, schAssnAssoc, schBillAssn)
         Dim dtBilledAssignment As DataTable = daoHelper.FillDataTable(cmdSelBillAssn, schBillAssn.TableName, False)
@@ -528,12 +528,12 @@ Partial Public Class DAOBase
         End If
 
         Dim BillingEndDate As DateTime = DateTime.Now
-        dtBilledAssignment.Rows(0)(schBillAssn.Fn(BilledAssignment.Fields.BillingEndDate)) = BillingEndDate
+        dtBilledAssignment.Rows(0)(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingEndDate)) = BillingEndDate
         daoHelper.UpdateDataTable(dtBilledAssignment, cmdSelBillAssn)
 
     End Sub
 
-    Private Function BilledAssignmentSelectByRelatedGuidCommand(daoHelper As DAOHelper, recordGuid As Guid, schAssoc As IClsBilledAssignmentAssociationSchema, schBillAssn As BilledAssignment) As System.Data.Common.DbCommand
+    Private Function BilledAssignmentSelectByRelatedGuidCommand(daoHelper As DAOHelper, recordGuid As Guid, schAssoc As IClsBilledAssignmentAssociationSchema, schBillAssn As Schema.BilledAssignment) As System.Data.Common.DbCommand
 
         Dim billedAssignmentGuidObj As Object = Me.ExecuteScalarByRecord(daoHelper, schAssoc.TableName, schAssoc.BilledAssignmentGUIDFieldName, recordGuid, schAssoc.RecordGuidFieldName)
 
@@ -549,9 +549,9 @@ Partial Public Class DAOBase
         builder.AddRawSQLText("SELECT * FROM ")
         builder.AddRawSQLText(schBillAssn.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schBillAssn.Fn(BilledAssignment.Fields.GUID), "=", billedAssignmentGuid, DbType.Guid)
+        builder.AddSQLExpression(schBillAssn.Fn(Schema.BilledAssignment.Fields.GUID), "=", billedAssignmentGuid, DbType.Guid)
         builder.AddRawSQLText(" AND NOT ")
-        builder.AddSQLExpression(schBillAssn.Fn(BilledAssignment.Fields.ItemType), "=", DTO.Table.BilledAssignment.ItemType.Switch, DbType.Byte)
+        builder.AddSQLExpression(schBillAssn.Fn(Schema.BilledAssignment.Fields.ItemType), "=", DTO.Table.BilledAssignment.ItemType.Switch, DbType.Byte)
 
         Return builder.BuildDbCommand(True)
     End Function
@@ -590,7 +590,7 @@ Partial Public Class DAOBase
         Dim dtBilledAssociationAssignments As DataTable = daoHelper.FillDataTable(cmdSelectBillAssignmentAssoc, schCustCodeBilledAssoc.TableName, False)
         If dtBilledAssociationAssignments.Rows.Count = 0 Then Exit Sub
 
-        Dim dateCol As String = schCustCodeBilledAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.BillingEndDate)
+        Dim dateCol As String = schCustCodeBilledAssoc.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date)
         For Each drCustCodeBilledAssignmentAssoc As DataRow In dtBilledAssociationAssignments.Rows
             If drCustCodeBilledAssignmentAssoc.IsNull(dateCol) = False Then Continue For
             drCustCodeBilledAssignmentAssoc(dateCol) = billingEndDate
@@ -642,7 +642,7 @@ Partial Public Class DAOBase
         If data.DataNotFound Then Exit Sub
 
         Dim DAOHelp As New DAOHelper(Nothing, Me.Transaction, Me.Connection)
-        Dim schBillAssn As New BilledAssignment
+        Dim schBillAssn As New Schema.BilledAssignment
         Dim cmdSelBillAssn As System.Data.Common.DbCommand = BilledAssignmentSelectByRelatedGuidCommand(DAOHelp, recordGuid, Me.m_settings.BilledAssignmentAssocSchema, schBillAssn)
         Dim dtBilledAssignment As DataTable = DAOHelp.FillDataTable(cmdSelBillAssn, schBillAssn.TableName)
         If dtBilledAssignment.Rows.Count = 0 Then Exit Sub
@@ -650,9 +650,9 @@ Partial Public Class DAOBase
         Dim drBilledAssignment As DataRow = dtBilledAssignment.Rows(0)
 
         'If a change is found proceed to adjust billed assignment records.
-        Dim oldBasName As String = drBilledAssignment(schBillAssn.Fn(BilledAssignment.Fields.Name)).ToString
-        Dim billedAssignmentSiteGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(BilledAssignment.Fields.SiteGUID)))
-        Dim billedAssignmentParentGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(BilledAssignment.Fields.ParentBilledAssignmentGuid)))
+        Dim oldBasName As String = drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Name)).ToString
+        Dim billedAssignmentSiteGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID)))
+        Dim billedAssignmentParentGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid)))
 
         Dim blnChangeDetected As Boolean = False
         If oldBasName <> data.PrimaryName Then blnChangeDetected = True
@@ -666,9 +666,9 @@ Partial Public Class DAOBase
             ChangeExistingBASWithNewName(dtBAS, data.PrimaryName)
         Else
             AdjustBilledAssignmentRecordsForSet(oldBasName, data.PrimaryName, billedAssignmentParentGUID, p_modelState, dtBilledAssignment, dtBAS)
-            drBilledAssignment(schBillAssn.Fn(BilledAssignment.Fields.Name)) = data.PrimaryName
+            drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Name)) = data.PrimaryName
             If data.SiteGUID <> Guid.Empty Then
-                drBilledAssignment(schBillAssn.Fn(BilledAssignment.Fields.SiteGUID)) = data.SiteGUID
+                drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID)) = data.SiteGUID
             End If
             DAOHelp.UpdateDataTable(dtBilledAssignment, cmdSelBillAssn)
         End If
@@ -686,7 +686,7 @@ Partial Public Class DAOBase
 
     Private Sub ChangeExistingBASWithNewName(dtBAS As DataTable, newName As String)
 
-        Dim fnName As String = schAssnBill.Fn(BilledAssignment.Fields.Name)
+        Dim fnName As String = schAssnBill.Fn(Schema.BilledAssignment.Fields.Name)
 
         For Each drBAS As DataRow In dtBAS.Rows
             drBAS(fnName) = newName
@@ -696,30 +696,30 @@ Partial Public Class DAOBase
     End Sub
 
     Private Function FindTheNumberPlanListingGUID(newDirLine As String) As Guid
-        Dim schNumberPlan As New NumberPlanListing
-        Dim srchItem As New Search.Item(schNumberPlan.Fn(NumberPlanListing.Fields.DirectoryNumber), "=", newDirLine, DbType.String)
+        Dim schNumberPlan As New Schema.NumberPlanListing
+        Dim srchItem As New Search.Item(schNumberPlan.Fn(Schema.NumberPlanListing.Fields.Directory_Number), "=", newDirLine, DbType.String)
         Dim dt9000 As DataTable = DoSelectWithoutDisplay(schNumberPlan.TableName, srchItem)
         If dt9000.Rows.Count = 0 Then Return Guid.Empty
 
-        Return GuidHelper.ObjectToGuid(dt9000.Rows(0).Item(schNumberPlan.Fn(NumberPlanListing.Fields.GUID)))
+        Return GuidHelper.ObjectToGuid(dt9000.Rows(0).Item(schNumberPlan.Fn(Schema.NumberPlanListing.Fields.GUID)))
     End Function
 
     Private Function GetBASDataTable(oldAssnName As String, parentBilledAssignmentGUID As Guid) As DataTable
-        Dim schBilledAssn As New BilledAssignment
+        Dim schBilledAssn As New Schema.BilledAssignment
         Dim daohlper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim builder As New DAOHelper.DAOCommandBuilder(daohlper)
         builder.AddRawSQLText("SELECT * FROM " & schBilledAssn.TableName)
         builder.AddRawSQLText(" WHERE ((")
-        builder.AddSQLExpression(schBilledAssn.Fn(BilledAssignment.Fields.Name), "=", oldAssnName, DbType.String)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Name), "=", oldAssnName, DbType.String)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schBilledAssn.Fn(BilledAssignment.Fields.ParentBilledAssignmentGuid), "=", parentBilledAssignmentGUID, DbType.Guid)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid), "=", parentBilledAssignmentGUID, DbType.Guid)
         builder.AddRawSQLText(") OR (")
-        builder.AddSQLExpression(schBilledAssn.Fn(BilledAssignment.Fields.Name), "=", oldAssnName, DbType.String)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Name), "=", oldAssnName, DbType.String)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schBilledAssn.Fn(BilledAssignment.Fields.GUID), "=", parentBilledAssignmentGUID, DbType.Guid)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.GUID), "=", parentBilledAssignmentGUID, DbType.Guid)
         builder.AddRawSQLText("))")
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schBilledAssn.Fn(BilledAssignment.Fields.BillingEndDate), " IS ", DBNull.Value, DbType.Date)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.BillingEndDate), " IS ", DBNull.Value, DbType.Date)
         Dim ds As DataSet = daohlper.DB.ExecuteDataSet(builder.BuildDbCommand(True))
         Return ds.Tables(0)
 
@@ -732,23 +732,23 @@ Partial Public Class DAOBase
         Dim verifyVal As Object
         If dtBAS.Rows.Count = 2 Then
             For Each drBilledAssignment As DataRow In dtBAS.Rows
-                verifyVal = drBilledAssignment.Item(schAssnBill.Fn(BilledAssignment.Fields.Name))
-                If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(BilledAssignment.Fields.ParentBilledAssignmentGuid))) = parentBilledAssignmentGUID Then
+                verifyVal = drBilledAssignment.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name))
+                If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid))) = parentBilledAssignmentGUID Then
                     If verifyVal IsNot Nothing AndAlso verifyVal.ToString <> "" Then
 
-                        newVal = CInt(drBilledAssignment(schAssnBill.Fn(BilledAssignment.Fields.ItemType)))
+                        newVal = CInt(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType)))
 
                     End If
                 End If
-                If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(BilledAssignment.Fields.GUID))) = parentBilledAssignmentGUID Then
+                If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID))) = parentBilledAssignmentGUID Then
                     If verifyVal IsNot Nothing AndAlso verifyVal.ToString <> "" Then
 
-                        oldVal = CInt(drBilledAssignment(schAssnBill.Fn(BilledAssignment.Fields.ItemType)))
+                        oldVal = CInt(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType)))
                     End If
 
                 End If
             Next
-            If oldVal = DTO.Table.BilledAssignment.ItemType.NA AndAlso newVal = DTO.Table.BilledAssignment.ItemType.Telephone Then
+            If oldVal = DTO.Table.BilledAssignment.ItemType.NoItem AndAlso newVal = DTO.Table.BilledAssignment.ItemType.Old_Telephone Then
                 Return True
             End If
         End If
@@ -872,7 +872,7 @@ Partial Public Class DAOBase
         If Me.m_settings.BilledAssignmentParentAssocSchema IsNot Nothing AndAlso m_settings.ParentGuidFieldName <> String.Empty Then
             'This load process is only used if a primary data set is not sent to this method
             If dsMain IsNot Nothing Then
-                Dim BAS As New BilledAssignment
+                Dim BAS As New Schema.BilledAssignment
                 Dim dtSource As DataTable = dsMain.Tables(0)
                 Dim drSource As DataRow = dtSource.Rows(0)
 
@@ -884,9 +884,9 @@ Partial Public Class DAOBase
                 dsMain = New DataSet
                 dsMain.Tables.Add(dtResult)
 
-                fnPrimaryField = BAS.Fn(BilledAssignment.Fields.Name)
+                fnPrimaryField = BAS.Fn(Schema.BilledAssignment.Fields.Name)
 
-                data.ParentBilledAssignmentGuid = DirectCast(dsMain.Tables(0).Rows(0).Item(BAS.Fn(BilledAssignment.Fields.GUID)), Guid)
+                data.ParentBilledAssignmentGuid = DirectCast(dsMain.Tables(0).Rows(0).Item(BAS.Fn(Schema.BilledAssignment.Fields.GUID)), Guid)
             Else
                 fnPrimaryField = String.Empty
 
@@ -945,14 +945,14 @@ Partial Public Class DAOBase
             ds = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
             'This load process is only used if a primary data set is not sent to this method
             If ds IsNot Nothing Then
-                Dim BAS As New BilledAssignment
+                Dim BAS As New Schema.BilledAssignment
                 Dim parentGuid As Guid = DirectCast(ds.Tables(tableIndex).Rows(rowIndex)(m_settings.ParentGuidFieldName), Guid)
                 Dim daoHlpr As New DAOHelper
                 Dim cmd As System.Data.Common.DbCommand = BilledAssignmentSelectByRelatedGuidCommand(daoHlpr, parentGuid, Me.m_settings.BilledAssignmentParentAssocSchema, BAS)
                 Dim dtResult As DataTable = daoHlpr.FillDataTable(cmd, BAS.TableName)
                 ds = New DataSet
                 ds.Tables.Add(dtResult)
-                fnPrimaryField = BAS.Fn(BilledAssignment.Fields.Name)
+                fnPrimaryField = BAS.Fn(Schema.BilledAssignment.Fields.Name)
             Else
                 fnPrimaryField = String.Empty
             End If
@@ -977,7 +977,7 @@ Partial Public Class DAOBase
 
     Protected Overridable Function DoAddAssignmentRecord_BilledAssignment_Update(daoHelper As DAOHelper, primaryData As BilledAssignmentParentNameAndGuid, schAssoc As IClsBilledAssignmentAssociationSchema, recGuid As Guid, p_modelState As ModelState) As Guid
 
-        Dim schBillAssn As New BilledAssignment
+        Dim schBillAssn As New Schema.BilledAssignment
         'Get the billed assignment record guid.
         Dim BillAssnGUID As Guid
 
@@ -996,24 +996,24 @@ Partial Public Class DAOBase
 
 
         If primaryData.ParentBilledAssignmentGuid <> Guid.Empty Then
-            dr(schBillAssn.Fn(BilledAssignment.Fields.ParentBilledAssignmentGuid)) = primaryData.ParentBilledAssignmentGuid
+            dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid)) = primaryData.ParentBilledAssignmentGuid
         End If
 
-        dr(schBillAssn.Fn(BilledAssignment.Fields.GUID)) = BillAssnGUID
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.GUID)) = BillAssnGUID
 
         Dim primaryName As String = primaryData.PrimaryName
 
 
-        If schAssoc.AssignmentType = DTO.Table.BilledAssignment.ItemType.Telephone Then
+        If schAssoc.AssignmentType = DTO.Table.BilledAssignment.ItemType.Old_Telephone Then
             Dim dropdownMask As New Framework.DataMask.MaskDropdown
             primaryName = dropdownMask.ApplyMask(primaryName, dropdownMask.TranslateMask("NUMBER", Nothing, Nothing))
         End If
 
-        dr(schBillAssn.Fn(BilledAssignment.Fields.Name)) = primaryName
-        dr(schBillAssn.Fn(BilledAssignment.Fields.ItemType)) = schAssoc.AssignmentType
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Name)) = primaryName
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.ItemType)) = schAssoc.AssignmentType
         Dim nowTime As DateTime? = DateTime.Now
-        dr(schBillAssn.Fn(BilledAssignment.Fields.BillingStartDate)) = nowTime
-        dr(schBillAssn.Fn(BilledAssignment.Fields.BillingLastUpdate)) = nowTime
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingStartDate)) = nowTime
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate)) = nowTime
         dt.Rows.Add(dr)
 
         daoHelper.UpdateDataTable(dt, cmdSelBillAssn)
@@ -1156,7 +1156,7 @@ Partial Public Class DAOBase
             builder.AddRawSQLText("SELECT " & schProfileAssoc.RecordGuidFieldName & " FROM ")
             builder.AddRawSQLText(schProfileAssoc.TableName)
 
-            Dim searchGroup As New Unique.Utilities.Search.Group(Search.SearchOperator.OR_)
+            Dim searchGroup As New Unique.Utilities.Search.Group(Search.SearchOperator.[OR])
             For Each privs As Framework.Security.Model.ProfilePrivileges In userPrivs.ProfileList
                 searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schProfileAssoc.ProfileGuidFieldName, "=", privs.ProfileGUID, DbType.Guid))
             Next
@@ -1189,7 +1189,7 @@ Partial Public Class DAOBase
     ''' <remarks>Guids for each record are found using the record guid field values from the profile association object.  Passing the appropriate guid field name as the field to search in the group allows the new search group to be appended to the primary search group for a list action</remarks>
     Public Function ReturnRecordsAccessibleBySite_CreateSearchGroup(userPrivs As Privileges, fieldNameToSearch As String) As Unique.Utilities.Search.Group
         Dim siteGuidHash As HashSet(Of Guid) = ReturnRecordsAccessibleBySite_CreateHashSet(userPrivs.UserGUID) 'now the site limited code is returning the siteguid instead of the UserSiteAssociation guid.
-        Dim searchGrp As New Unique.Utilities.Search.Group(Search.SearchOperator.OR_)
+        Dim searchGrp As New Unique.Utilities.Search.Group(Search.SearchOperator.[OR])
 
         For Each siteGuid As Guid In siteGuidHash
             searchGrp.AddItemToSearch(New Unique.Utilities.Search.Item(fieldNameToSearch, "=", siteGuid, DbType.Guid))
@@ -1239,7 +1239,7 @@ Partial Public Class DAOBase
 
     Public Function CreateSearchGroupFromDataTableColumnValues(dt As DataTable, columnNameInTable As String, fieldNameToSearch As String, addEmptyGuidIfNoSearchItems As Boolean) As Unique.Utilities.Search.Group
         Dim col As DataColumn = dt.Columns(columnNameInTable)
-        Dim searchGrp As New Unique.Utilities.Search.Group(Search.SearchOperator.OR_)
+        Dim searchGrp As New Unique.Utilities.Search.Group(Search.SearchOperator.[OR])
         Dim strPreSearchFieldText As String = String.Empty
         Dim nInstr As Integer = InStr(fieldNameToSearch, ".")
         If nInstr > 0 Then
@@ -1648,20 +1648,20 @@ Partial Public Class DAOBase
         Dim dr As DataRow
         If dt.Rows.Count > 0 Then
             dr = dt.Rows(0)
-            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.SearchDate)) = DateAndTime.Now
+            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.Last_Used_Date)) = DateAndTime.Now
         Else
             dr = dt.NewRow
             dr(schQuerySave.Fn(QueryBuilderSearch.Fields.GUID)) = Guid.NewGuid
             dr(schQuerySave.Fn(QueryBuilderSearch.Fields.ActionKey)) = p_modelState.ActionKey
-            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.IsSaved)) = False
-            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.SearchDate)) = DateAndTime.Now
+            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.Is_Saved)) = False
+            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.Last_Used_Date)) = DateAndTime.Now
             dr(schQuerySave.Fn(QueryBuilderSearch.Fields.SearchText)) = searchText
             dr(schQuerySave.Fn(QueryBuilderSearch.Fields.UserGUID)) = m_UserPrivs.UserGUID
             dt.Rows.Add(dr)
         End If
         If saveName <> String.Empty Then
-            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.SaveName)) = saveName
-            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.IsSaved)) = True
+            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.Search_Name)) = saveName
+            dr(schQuerySave.Fn(QueryBuilderSearch.Fields.Is_Saved)) = True
         End If
         daoHlpr.UpdateDataTable(dt, cmdSelect)
     End Sub
@@ -1679,22 +1679,22 @@ Partial Public Class DAOBase
             srchGrp1.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.UserGUID), "<>", m_UserPrivs.UserGUID, DbType.Guid))
         End If
         If searchByIsSaved Then
-            Dim srchGrp2 As New Unique.Utilities.Search.Group(Search.SearchOperator.OR_)
-            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.IsSaved), "=", searchByIsSaved, DbType.Boolean))
-            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.SaveName), " IS NOT ", DBNull.Value, DbType.String))
+            Dim srchGrp2 As New Unique.Utilities.Search.Group(Search.SearchOperator.[OR])
+            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.Is_Saved), "=", searchByIsSaved, DbType.Boolean))
+            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.Search_Name), " IS NOT ", DBNull.Value, DbType.String))
             srchGrp1.AddGroupToSearch(srchGrp2)
         Else
             Dim srchGrp2 As New Unique.Utilities.Search.Group
-            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.IsSaved), "=", searchByIsSaved, DbType.Boolean))
-            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.SaveName), " IS ", DBNull.Value, DbType.String))
+            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.Is_Saved), "=", searchByIsSaved, DbType.Boolean))
+            srchGrp2.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.Search_Name), " IS ", DBNull.Value, DbType.String))
             srchGrp1.AddGroupToSearch(srchGrp2)
         End If
         daoBuild.AddWhereClauseFromSearchGroup(srchGrp1)
         daoBuild.AddRawSQLText(" ORDER BY ")
-        daoBuild.AddRawSQLText(schQuerySave.Fn(QueryBuilderSearch.Fields.IsSaved))
+        daoBuild.AddRawSQLText(schQuerySave.Fn(QueryBuilderSearch.Fields.Is_Saved))
         daoBuild.AddRawSQLText(" DESC")
         daoBuild.AddCommaToSQLText()
-        daoBuild.AddRawSQLText(schQuerySave.Fn(QueryBuilderSearch.Fields.SearchDate))
+        daoBuild.AddRawSQLText(schQuerySave.Fn(QueryBuilderSearch.Fields.Last_Used_Date))
         daoBuild.AddRawSQLText(" DESC")
         Dim dt = m_daoHelper.FillDataTable(daoBuild.BuildDbCommand(True), schQuerySave.TableName)
         p_modelState.HashTable(keyInModelState) = dt
@@ -1709,7 +1709,7 @@ Partial Public Class DAOBase
         Dim srchGrp1 As New Unique.Utilities.Search.Group
         srchGrp1.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.ActionKey), "=", p_modelState.ActionKey, DbType.String))
         srchGrp1.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.UserGUID), "=", m_UserPrivs.UserGUID, DbType.Guid))
-        srchGrp1.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.SaveName), "=", saveName, DbType.String))
+        srchGrp1.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.Search_Name), "=", saveName, DbType.String))
         srchGrp1.AddItemToSearch(New Unique.Utilities.Search.Item(schQuerySave.Fn(QueryBuilderSearch.Fields.SearchText), "<>", searchString, DbType.String))
         daoBuild.AddWhereClauseFromSearchGroup(srchGrp1)
         m_daoHelper.DB.ExecuteNonQuery(daoBuild.BuildDbCommand(True))
@@ -1732,7 +1732,7 @@ Partial Public Class DAOBase
         Dim recordGuid As Guid = DirectCast(p_modelState.HashTable("GUID"), Guid)
         Dim assocSchema As IClsSiteAssociationSchema = m_settings.Actions.Site.AssociationSchema
 
-        Dim siteSchema As New Site
+        Dim siteSchema As New Schema.Site
 
         Dim daoHlpr As New DAOHelper
 
@@ -1742,21 +1742,21 @@ Partial Public Class DAOBase
         builder.AddRawSQLText(assocSchema.TableName)
         builder.AddRawSQLText(".*")
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(siteSchema.Fn(Site.Fields.CLLICode, True))
+        builder.AddRawSQLText(siteSchema.Fn(Schema.Site.Fields.Site_Code, True))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(siteSchema.Fn(Site.Fields.CLLICode_Description, True))
+        builder.AddRawSQLText(siteSchema.Fn(Schema.Site.Fields.Site_Description, True))
         builder.AddRawSQLText(" FROM ")
-        builder.AddRawSQLText(ADOMod.SQLInnerJoin(assocSchema.TableName, assocSchema.SiteGuidFieldName, siteSchema.TableName, siteSchema.Fn(Site.Fields.GUID), True))
+        builder.AddRawSQLText(ADOMod.SQLInnerJoin(assocSchema.TableName, assocSchema.SiteGuidFieldName, siteSchema.TableName, siteSchema.Fn(Schema.Site.Fields.GUID), True))
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(assocSchema.TableName & "." & assocSchema.RecordGuidFieldName, "=", assocSchema.RecordGuidFieldName, recordGuid, System.Data.DbType.Guid, True)
         builder.AddRawSQLText(" ORDER BY ")
-        builder.AddRawSQLText(siteSchema.Fn(Site.Fields.CLLICode_Description, True))
+        builder.AddRawSQLText(siteSchema.Fn(Schema.Site.Fields.Site_Description, True))
 
         Dim cmd = builder.BuildDbCommand(True)
 
         Dim dt = daoHlpr.FillDataTable(cmd, assocSchema.TableName)
 
-        Common.Display.Utilities.SetVisibleFieldsInDataTable_HideGuidType(dt)
+        Common.Display.Utilities.SetVisibleFieldsInDataTable_HideGuidType(dt, Nothing)
         Dim ds As New DataSet
         ds.Tables.Add(dt)
 
@@ -1900,7 +1900,7 @@ Partial Public Class DAOBase
         If recordGuid = Guid.Empty Then Exit Sub
         If ConvHelper.TryBoolean(p_modelState.HashTable("RecordLocking_DontLockRecord"), False) = True Then Exit Sub
 
-        Dim schRecordLock As New RecordLocking
+        Dim schRecordLock As New Schema.RecordLocking
         Dim daoHlper As New DAOHelper
         Dim recordLocked As Boolean = Me.LockRecord_DoLock(p_modelState, tableName,
                                                                recordGuid, schRecordLock, daoHlper)
@@ -1912,7 +1912,7 @@ Partial Public Class DAOBase
             Dim drLockRecord As DataRow = Me.LockRecord_LoadLockRecord(recordGuid, schRecordLock)
             If drLockRecord Is Nothing Then Exit Sub
 
-            Dim DateTimeLocked As Date = CDate(drLockRecord(schRecordLock.Fn(Schema.RecordLocking.Fields.DateTimeLocked)))
+            Dim DateTimeLocked As Date = CDate(drLockRecord(schRecordLock.Fn(Schema.RecordLocking.Fields.Open_Time)))
 
             p_modelState.HashTable("RecordLocking_LockDuration") = DateTimeManip.TimeSpanToString(Now - DateTimeLocked)
 
@@ -1922,9 +1922,9 @@ Partial Public Class DAOBase
 
             Dim schUsers As New UserLookup
             Dim fnUserInfo As String = "(" &
-                             schUsers.Fn(UserLookup.Fields.LastName) & " + ' (' + ISNULL(" &
-                             schUsers.Fn(UserLookup.Fields.Category) & ",'') + ' ' + ISNULL(" &
-                             schUsers.Fn(UserLookup.Fields.DOMAIN_NAME) & ",'') + ')') AS User_Info"
+                             schUsers.Fn(UserLookup.Fields.Last_Name) & " + ' (' + ISNULL(" &
+                             schUsers.Fn(UserLookup.Fields.User_Job_Title) & ",'') + ' ' + ISNULL(" &
+                             schUsers.Fn(UserLookup.Fields.User_Name) & ",'') + ')') AS User_Info"
             Dim userInfo As String = StringManip.ObjectToString(ExecuteScalarByRecord(daoHlper, schUsers.TableName, fnUserInfo, userGuid))
 
 
@@ -1945,7 +1945,7 @@ Partial Public Class DAOBase
     End Sub
 
     Protected Function LockRecord_DoLock(p_modelState As ModelState, tableName As String, recordGuid As Guid,
-                               schRecordLock As RecordLocking, helperDAO As DAOHelper) As Boolean
+                               schRecordLock As Schema.RecordLocking, helperDAO As DAOHelper) As Boolean
 
         Dim builder As New DAOHelper.DAOCommandBuilder(helperDAO)
         Dim macAddress As String = Numbers.MacAddresses
@@ -1961,7 +1961,7 @@ Partial Public Class DAOBase
 
         'Select records
 
-        Dim SecurityMonitorschema As New SecurityMonitor
+        Dim SecurityMonitorschema As New Schema.SecurityMonitor
         Dim srchSecurityMonitor As New Unique.Utilities.Search.Item(SecurityMonitorschema.Fn(Schema.SecurityMonitor.Fields.GUID), "=", securityMonitorGUID, DbType.Guid)
         Dim dt As DataTable = DoSelectWithoutDisplay(SecurityMonitorschema.TableName, srchSecurityMonitor)
 
@@ -1983,34 +1983,34 @@ Partial Public Class DAOBase
         builder.AddRawSQLText(" (")
         builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.GUID))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.TableName))
+        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.Display_or_Table_Name))
         builder.AddCommaToSQLText()
         builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.UserGuid))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.DateTimeLocked))
+        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.Open_Time))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.MacAddress))
+        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.MAC_Address))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.ComputerName))
+        builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.Computer_Name))
         If addSecurityMonitor Then
             builder.AddCommaToSQLText()
-            builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.SecurityMonitor))
+            builder.AddRawSQLText(schRecordLock.Fn(Schema.RecordLocking.Fields.SecurityMonitorGUID))
         End If
         builder.AddRawSQLText(") VALUES (")
         builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.GUID), recordGuid, DbType.Guid)
         builder.AddCommaToSQLText()
-        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.TableName), StringManip.Truncate(tableName, 64), DbType.String)
+        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.Display_or_Table_Name), StringManip.Truncate(tableName, 64, False), DbType.String)
         builder.AddCommaToSQLText()
         builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.UserGuid), m_UserPrivs.UserGUID, DbType.Guid)
         builder.AddCommaToSQLText()
-        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.DateTimeLocked), DateAndTime.Now, DbType.Date)
+        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.Open_Time), DateAndTime.Now, DbType.Date)
         builder.AddCommaToSQLText()
-        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.MacAddress), macAddress, DbType.String)
+        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.MAC_Address), macAddress, DbType.String)
         builder.AddCommaToSQLText()
-        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.ComputerName), errAddress, DbType.String)
+        builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.Computer_Name), errAddress, DbType.String)
         If addSecurityMonitor Then
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.SecurityMonitor), securityMonitorGUID, DbType.Guid)
+            builder.AddSQLParameter(schRecordLock.Fn(Schema.RecordLocking.Fields.SecurityMonitorGUID), securityMonitorGUID, DbType.Guid)
         End If
         builder.AddRawSQLText(")")
 
@@ -2030,14 +2030,14 @@ Partial Public Class DAOBase
         Return result
     End Function
 
-    Private Function SameComputer(recordGuid As Guid, schRecordLock As RecordLocking, MacAddress As String, HelperDAO As DAOHelper) As Boolean
+    Private Function SameComputer(recordGuid As Guid, schRecordLock As Schema.RecordLocking, MacAddress As String, HelperDAO As DAOHelper) As Boolean
 
         Dim builder As New DAOHelper.DAOCommandBuilder(HelperDAO)
         builder.AddRawSQLText("SELECT * FROM " & schRecordLock.TableName)
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(schRecordLock.Fn(Schema.RecordLocking.Fields.GUID), "=", recordGuid, DbType.Guid)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schRecordLock.Fn(Schema.RecordLocking.Fields.MacAddress), "=", MacAddress, DbType.String)
+        builder.AddSQLExpression(schRecordLock.Fn(Schema.RecordLocking.Fields.MAC_Address), "=", MacAddress, DbType.String)
         Dim cmd As System.Data.Common.DbCommand = builder.BuildDbCommand(True)
 
         Try
@@ -2055,7 +2055,7 @@ Partial Public Class DAOBase
 
     End Function
 
-    Protected Function LockRecord_LoadLockRecord(recordGuid As Guid, schRecordLock As RecordLocking) As DataRow
+    Protected Function LockRecord_LoadLockRecord(recordGuid As Guid, schRecordLock As Schema.RecordLocking) As DataRow
         Dim recordLockSrch As New Unique.Utilities.Search.Item(schRecordLock.Fn(Schema.RecordLocking.Fields.GUID), "=", recordGuid, DbType.Guid)
         Dim dtLock As DataTable = DoSelectWithoutDisplay(schRecordLock.TableName, recordLockSrch)
 
@@ -2133,13 +2133,13 @@ Partial Public Class DAOBase
         With row
             .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.GUID)) = Guid.NewGuid
             .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.UserGUID)) = Me.m_UserPrivs.UserGUID
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.WorkOrderGUID)) = WorkOrderGUID
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.ActivityDate)) = DateAndTime.Now
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.ComponentName)) = CompName
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.ActionName)) = action
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.StartStatus)) = Schema.WorkOrderMain.CurrentStatus.None
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.ActivitySource)) = Schema.WorkOrderActivity.LogSource.Schedule
-            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.EndStatus)) = Schema.WorkOrderMain.CurrentStatus.None
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.OrderGUID)) = WorkOrderGUID
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.Activity_Date)) = DateAndTime.Now
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.Component_Name)) = CompName
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.Activity_Note)) = action
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.Order_Status)) = Schema.WorkOrderMain.CurrentStatus.None
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.SrcCode)) = DTO.Table.WorkOrderActivity.LogSource.Schedule
+            .Item(schWorkOrderActivity.Fn(Schema.WorkOrderActivity.Fields.Work_Center_Status)) = Schema.WorkOrderMain.CurrentStatus.None
 
         End With
 

@@ -384,7 +384,7 @@ Optional customDropDownSearchGroup As Unique.Utilities.Search.Group = Nothing) A
     End Function
     Protected Overridable Function DoSummaryList_SelectClauseOverrideFields(p_modelState As ModelState, groupByFields As String, displayKey As String) As String
 
-        Dim selectList As String = "COUNT(*) AS " & Schema.GeneralSummary.Fields.Total.ToString
+        Dim selectList As String = "COUNT(*) AS " & Schema.GeneralSummary.Fields.Total_Records.ToString
 
         If p_modelState.HashTable.Contains("Summary_SelectAddToAggregate") Then
             Dim strAddToAggregate As String = p_modelState.HashTable("Summary_SelectAddToAggregate").ToString

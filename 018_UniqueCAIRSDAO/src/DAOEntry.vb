@@ -191,7 +191,7 @@ Public Class DAOEntry
             For Each dt As DataTable In DirectCast(p_modelState.HashTable.Item("DataSet"), DataSet).Tables
                 For Each dc As DataColumn In dt.Columns
                     'Every column should be set to be visible to user regardless of purpose. The callee will decide what it will need for filtering, sorting.
-                    Display.VisibleToUser(dc) = True
+                    Display.Properties.VisibleToUser(dc) = True
                 Next
             Next
 
@@ -217,8 +217,8 @@ Public Class DAOEntry
             ' the text after the drop-down prefix is not enabled for the action type. Rows are
             ' cleared, but the table and its columns stay.
             For Each dt As DataTable In DirectCast(p_modelState.HashTable.Item("DataSet"), DataSet).Tables
-                If dt.TableName.StartsWith(Display.DropDownTableName) Then
-                    If Not ImportDropDown.IsDropDownEnabled(p_modelState.HashTable.Item("ImportExternalData.ActionType").ToString, dt.TableName.Substring(Display.DropDownTableName.Length)) Then
+                If dt.TableName.StartsWith(Display.Properties.DropDownTableName(String.Empty)) Then
+                    If Not ImportDropDown.IsDropDownEnabled(p_modelState.HashTable.Item("ImportExternalData.ActionType").ToString, dt.TableName.Substring(Display.Properties.DropDownTableName(String.Empty).Length)) Then
                         dt.Clear()
                     End If
                 End If
@@ -234,8 +234,8 @@ Public Class DAOEntry
                     For Each depndencyField As String In dependencyFields
 
                         With CType(p_modelState.HashTable.Item("DataSet"), DataSet)
-                            If .Tables.Contains(Display.DropDownTableName(depndencyField)) Then
-                                .Tables.Item(Display.DropDownTableName(depndencyField)).Clear()
+                            If .Tables.Contains(Display.Properties.DropDownTableName(depndencyField)) Then
+                                .Tables.Item(Display.Properties.DropDownTableName(depndencyField)).Clear()
                             End If
                         End With
                     Next

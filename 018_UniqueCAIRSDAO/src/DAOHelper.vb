@@ -59,12 +59,12 @@ Public Class DAOHelper
         ' name the builder writes.
         Dim DBType As String = ConfigurationManager.AppSettings("DBType")
         Select Case DBType
-            Case DBField.EnumDBType.OleDb.ToString
-                Return DBField.EnumDBType.OleDb
+            Case DBField.EnumDBType.MSAccess.ToString
+                Return DBField.EnumDBType.MSAccess
             Case DBField.EnumDBType.Odbc.ToString
                 Return DBField.EnumDBType.Odbc
-            Case DBField.EnumDBType.Sql.ToString
-                Return DBField.EnumDBType.Sql
+            Case DBField.EnumDBType.SQLServer.ToString
+                Return DBField.EnumDBType.SQLServer
             Case DBField.EnumDBType.Oracle.ToString
                 Return DBField.EnumDBType.Oracle
             Case Else
@@ -98,11 +98,11 @@ Public Class DAOHelper
     Private Shared Function GetNewParameter() As DbParameter
         Dim DBType As String = ConfigurationManager.AppSettings("DBType")
         Select Case DBType
-            Case DBField.EnumDBType.OleDb.ToString
+            Case DBField.EnumDBType.MSAccess.ToString
                 Return New OleDb.OleDbParameter
             Case DBField.EnumDBType.Odbc.ToString
                 Return New Odbc.OdbcParameter
-            Case DBField.EnumDBType.Sql.ToString
+            Case DBField.EnumDBType.SQLServer.ToString
                 Return New SqlClient.SqlParameter
             Case DBField.EnumDBType.Oracle.ToString
                 Return New OracleClient.OracleParameter
@@ -120,7 +120,7 @@ Public Class DAOHelper
         Dim DBType As DBField.EnumDBType = GetDBType()
         Dim dta As DbDataAdapter = Nothing
         Select Case DBType
-            Case DBField.EnumDBType.OleDb
+            Case DBField.EnumDBType.MSAccess
                 Dim adp As New OleDb.OleDbDataAdapter
                 m_dbCommandBuilder = New OleDb.OleDbCommandBuilder(adp)
                 dta = adp
@@ -130,7 +130,7 @@ Public Class DAOHelper
                 Dim adp As New OracleClient.OracleDataAdapter
                 m_dbCommandBuilder = New OracleClient.OracleCommandBuilder(adp)
                 dta = adp
-            Case DBField.EnumDBType.Sql
+            Case DBField.EnumDBType.SQLServer
                 Dim adp As New SqlClient.SqlDataAdapter
                 m_dbCommandBuilder = New SqlClient.SqlCommandBuilder(adp)
                 dta = adp
@@ -579,13 +579,13 @@ Public Class DAOHelper
 
 
                 If searchItem.TableName = "" Then
-                    If searchItem.SimpleSqlFunction = SimpleSqlFunctionType.NoFunction Then
+                    If searchItem.SimpleSqlFunction = SimpleSqlFunctionType.None Then
                         AddSQLExpression(searchItem.FieldName, searchItem.SearchOperator, searchItem.ParameterName, searchItem.ParameterValue, searchItem.ParameterDataType)
                     Else
                         AddSQLExpression(searchItem.FieldName, searchItem.SearchOperator, searchItem.ParameterName, searchItem.ParameterValue, searchItem.ParameterDataType, searchItem.SimpleSqlFunction)
                     End If
                 Else
-                    If searchItem.SimpleSqlFunction = SimpleSqlFunctionType.NoFunction Then
+                    If searchItem.SimpleSqlFunction = SimpleSqlFunctionType.None Then
                         AddSQLExpression(searchItem.TableName & "." & searchItem.FieldName, searchItem.SearchOperator, searchItem.ParameterName, searchItem.ParameterValue, searchItem.ParameterDataType)
                     Else
                         AddSQLExpression(searchItem.TableName & "." & searchItem.FieldName, searchItem.SearchOperator, searchItem.ParameterName, searchItem.ParameterValue, searchItem.ParameterDataType, searchItem.SimpleSqlFunction)
@@ -814,7 +814,7 @@ Public Class DAOHelper
             Dim strReturn As String = ""
             Dim DBType As DBField.EnumDBType = m_daoHelper.GetDBType()
             Select Case DBType
-                Case DBField.EnumDBType.OleDb
+                Case DBField.EnumDBType.MSAccess
                     ' OleDb and Odbc drop the name, so parameters bind by position and must be
                     ' added in the same order as their markers appear in the text.
                     strReturn = "?"
@@ -822,7 +822,7 @@ Public Class DAOHelper
                     strReturn = "?"
                 Case DBField.EnumDBType.Oracle
                     strReturn = "@" & parameterName
-                Case DBField.EnumDBType.Sql
+                Case DBField.EnumDBType.SQLServer
                     strReturn = "@" & parameterName
                 Case Else
                     Throw New UniqueException(String.Format(My.Resources.DataBaseNotSupported, DBType.ToString))
@@ -860,10 +860,10 @@ Public Class DAOHelper
             End Set
         End Property
         Public Sub AddField(ByVal fieldName As String, ByVal value As Object, ByVal dataType As DbType)
-            m_lstParams.Add(New Search.Item(fieldName, "=", value, dataType, "", SimpleSqlFunctionType.NoFunction))
+            m_lstParams.Add(New Search.Item(fieldName, "=", value, dataType, "", SimpleSqlFunctionType.None))
         End Sub
         Public Sub AddField(ByVal fieldName As String, ByVal parameterName As String, ByVal value As Object, ByVal dataType As DbType)
-            m_lstParams.Add(New Search.Item(fieldName, "=", parameterName, value, dataType, "", SimpleSqlFunctionType.NoFunction))
+            m_lstParams.Add(New Search.Item(fieldName, "=", parameterName, value, dataType, "", SimpleSqlFunctionType.None))
         End Sub
         Public Sub AddField(ByVal item As Search.Item)
             m_lstParams.Add(item)
@@ -989,7 +989,7 @@ Public Class DAOHelper
         Public Shared Function GetCommandFromSchema(ByVal daoHelper As DAOHelper, ByVal schema As IClsDatabaseSchema, Optional ByVal OrderByClause As String = Nothing) As DbCommand
             Dim bld As New DAOCommandBuilder(daoHelper)
             bld.AddRawSQLText("SELECT * FROM ")
-            bld.AddRawSQLText(schema.TableName)
+            bld.AddRawSQLText(DirectCast(schema, Utilities.IClsDataDefinition).TableOrViewName)
             ' The clause is appended directly after the table name, so it must start with a space,
             ' for example " ORDER BY NAME".
             If OrderByClause Is Nothing = False Then
@@ -1002,7 +1002,7 @@ Public Class DAOHelper
             Dim dt As DataTable
             ' Only the first result table is used, and it is renamed to the schema's table name.
             dt = daoHelper.DB.ExecuteDataSet(cmd).Tables(0)
-            dt.TableName = schema.TableName
+            dt.TableName = DirectCast(schema, Utilities.IClsDataDefinition).TableOrViewName
             Return dt
         End Function
     End Class

@@ -17,8 +17,8 @@ Public Class WorkFlowComponentAssociation : Inherits DAOBase
         rval.Displays.List = "WorkFlowComponentAssociation.List"
         ' Field names are resolved through the schema instance here, while the template classes
         ' below use the enum member name.
-        rval.ParentGuidFieldName = s.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.WorkFlowCollectionGUID)
-        rval.PrimarySortField = s.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.Title)
+        rval.ParentGuidFieldName = s.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.WorkFlowWorkCenterAssocGUID)
+        rval.PrimarySortField = s.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.Data_Component)
         Return rval
     End Function
 End Class
@@ -34,8 +34,8 @@ Public Class WorkFlowFieldAssociation : Inherits DAOBase
         rval.SourceSchema = s
         rval.Displays.InsertUpdate = "WorkFlowFieldAssociation.InsertUpdate"
         rval.Displays.List = "WorkFlowFieldAssociation.List"
-        rval.ParentGuidFieldName = s.Fn(Common.Schema.WorkFlowFieldAssociation.Fields.WorkFlowCollectionGUID)
-        rval.PrimarySortField = s.Fn(Common.Schema.WorkFlowFieldAssociation.Fields.Title)
+        rval.ParentGuidFieldName = s.Fn(Common.Schema.WorkFlowFieldAssociation.Fields.WorkFlowWorkCenterAssocGUID)
+        rval.PrimarySortField = s.Fn(Common.Schema.WorkFlowFieldAssociation.Fields.Position)
         Return rval
     End Function
 End Class
@@ -67,10 +67,10 @@ Public Class WorkFlowTemplateDataComponents : Inherits DAOBase
         Dim rval As New DAOBaseHelper(New Common.Actions.WorkFlowTemplateDataComponents, "Work Basket Data Component")
         ' Rows are sorted by parent collection first and ProcessOrder second, so each collection's
         ' components appear together in process order.
-        rval.PrimarySortField = Common.Schema.WorkFlowTemplateDataComponents.Fields.WorkFlowCollectionGUID.ToString()
-        rval.SecondarySortField = Common.Schema.WorkFlowTemplateDataComponents.Fields.ProcessOrder.ToString()
+        rval.PrimarySortField = Common.Schema.WorkFlowTemplateDataComponents.Fields.WorkFlowTemplateGUID.ToString()
+        rval.SecondarySortField = Common.Schema.WorkFlowTemplateDataComponents.Fields.Sort_Order.ToString()
         rval.SourceSchema = New Common.Schema.WorkFlowTemplateDataComponents
-        rval.ParentGuidFieldName = Common.Schema.WorkFlowTemplateDataComponents.Fields.WorkFlowCollectionGUID.ToString()
+        rval.ParentGuidFieldName = Common.Schema.WorkFlowTemplateDataComponents.Fields.WorkFlowTemplateGUID.ToString()
         rval.Displays.InsertUpdate = "WorkFlowTemplateDataComponents.InsertUpdate"
         rval.Displays.List = "WorkFlowTemplateDataComponents.List"
         Return rval

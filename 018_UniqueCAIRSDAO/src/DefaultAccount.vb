@@ -29,7 +29,7 @@ Public Class DefaultAccount
     End Sub
 
     Private Function GetSettingKey(p_modelState As ModelState) As String
-        Return CStr(p_modelState.HashTable(Common.Schema.SystemGUIDSetting.Fields.Setting_Key.ToString()))
+        Return CStr(p_modelState.HashTable(Common.Schema.SystemGUIDSetting.Fields.SettingKey.ToString()))
     End Function
 
     Private Function LoadDefaultGuid(settingKey As String) As Guid

@@ -137,7 +137,7 @@ Public Class DirectoryLine
         Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        cmdBuilder.AddRawSQLText("SELECT " & Common.Schema.NumberPlanListing.Fields.DirectoryNumber.ToString & " FROM ")
+        cmdBuilder.AddRawSQLText("SELECT " & Common.Schema.NumberPlanListing.Fields.Directory_Number.ToString & " FROM ")
         cmdBuilder.AddRawSQLText("NumberPlanListing WHERE ")
         cmdBuilder.AddSQLExpression(Common.Schema.NumberPlanListing.Fields.GUID.ToString, "=", numPlanGuid, DbType.Guid)
 
@@ -184,7 +184,7 @@ Public Class DirectoryLine
         ' Sorting PrimaryDirectoryLineGUID descending puts the null values, which are the
         ' primary rows, after the secondary rows.
         Dim tmpDS As DataSet = db.BuildDisplayDataByUserPrivileges("DirectoryLine.InsertUpdate", m_UserPrivs, searchGroup _
-                                                                   , "ORDER BY " & Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID.ToString & " DESC", Nothing, dsMain, p_modelState, Nothing, Nothing)
+                                                                   , "ORDER BY " & Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID.ToString & " DESC", Nothing, dsMain, p_modelState, Nothing, Nothing)
 
         AddMDNLinksToDirectoryLine(dsMain, dsMain.Tables("DirectoryLine"))
     End Sub
@@ -222,7 +222,7 @@ Public Class DirectoryLine
                 'see if any numbers are being changed, then make sure the n umbers are only a part of a singe line, else update the other lines
                 If dsMainModifiedRecs IsNot Nothing Then
                     For Each dr As DataRow In dsMainModifiedRecs.Tables(dirLineSchema.TableName).Rows
-                        If dr(dirLineSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)) Is DBNull.Value Then
+                        If dr(dirLineSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)) Is DBNull.Value Then
                             'this is a primary record of a muliple number line, all we have to do is to set all the 
                             'lowest buttons (the other records in the multiple number line) with the new gain, which
                             'is done in the update.da.updatedata method
@@ -252,7 +252,7 @@ Public Class DirectoryLine
                                     newGuid = CType(dr(dirLineSchema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID), DataRowVersion.Current), Guid)
                                     If origGuid <> newGuid Then
                                         Dim n As New MultNumberNeedingUpdate With {
-                                            .DirLineGuid = CType(dr(dirLineSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)), Guid),
+                                            .DirLineGuid = CType(dr(dirLineSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)), Guid),
                                             .NumberPlanListingGuid = newGuid
                                         }
                                         lstDirLineGuidsAndUpdatedNumGuid.Add(n)
@@ -310,7 +310,7 @@ Public Class DirectoryLine
 
                 Dim dt As DataTable = daoHelper.FillDataTable(cmd, dLSchema.TableName, False, False)
 
-                If IsDataTableWithRows(dt) Then
+                If ADOMod.IsDataTableWithRows(dt) Then
                     Dim dr1 As DataRow = dt.Rows(0)
                     dr1(dLSchema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) = mult.NumberPlanListingGuid
                     DoUpdateWithoutDisplay(dt, Transaction)
@@ -327,7 +327,7 @@ Public Class DirectoryLine
     Private Sub UpdateCS2100AndSL100SecondaryAppearanceNumbers(needUpdate As List(Of MultNumberNeedingUpdate))
         Dim dLSchema As New Common.Schema.DirectoryLine
         Dim SecondCall As String
-        Dim GuidItem As New Utilities.Search.Item(dLSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim GuidItem As New Utilities.Search.Item(dLSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
         Using daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Using Cmd As System.Data.Common.DbCommand = MyBase.BuildCommandWithoutDisplay(daoHelper, dLSchema.TableName, GuidItem, Nothing, 0, "*", Nothing, False)
                 Cmd.Connection = Connection
@@ -339,7 +339,7 @@ Public Class DirectoryLine
 
                     Dim dt As DataTable = daoHelper.FillDataTable(Cmd, dLSchema.TableName, False, False)
 
-                    If IsDataTableWithRows(dt) Then
+                    If ADOMod.IsDataTableWithRows(dt) Then
                         For Each drToChange As DataRow In dt.Rows
                             drToChange(dLSchema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) = n.NumberPlanListingGuid
                         Next
@@ -373,7 +373,7 @@ Public Class DirectoryLine
                 For Each n In needUpdate
                     Cmd.Parameters(0).Value = n.DirLineGuid
                     Dim dt As DataTable = daoHelper.FillDataTable(Cmd, dlPortSchema.ViewName, False, False)
-                    If IsDataTableWithRows(dt) Then
+                    If ADOMod.IsDataTableWithRows(dt) Then
                         For Each dr As DataRow In dt.Rows
                             If Not dr(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.Line)) Is DBNull.Value Then
                                 'here we are parsing out the called number from the set config
@@ -408,21 +408,21 @@ Public Class DirectoryLine
     ''' </summary>
     Private Sub UpdateCS1000SecondaryAppearanceNumbers_ChangePrimary(originalPrimaryDirLineGUID As Guid, newPrimaryDirLineGUID As Guid)
         Dim dlSchema As New Common.Schema.DirectoryLine
-        Dim guidItem As New Utilities.Search.Item(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim guidItem As New Utilities.Search.Item(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
         Using daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Using Cmd As System.Data.Common.DbCommand = MyBase.BuildCommandWithoutDisplay(daoHelper, dlSchema.TableName, guidItem, Nothing, 0, "*", Nothing, False)
                 Cmd.Connection = Connection
                 Cmd.Transaction = Transaction
                 Cmd.Parameters(0).Value = originalPrimaryDirLineGUID
                 Dim dt As DataTable = daoHelper.FillDataTable(Cmd, dlSchema.TableName, False, False)
-                If IsDataTableWithRows(dt) Then
+                If ADOMod.IsDataTableWithRows(dt) Then
                     For Each dr As DataRow In dt.Rows
                         Dim rowGuid As Guid
                         rowGuid = GuidHelper.ObjectToGuid(dr.Item(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.GUID)))
                         If rowGuid = newPrimaryDirLineGUID Then
-                            dr(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)) = DBNull.Value
+                            dr(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)) = DBNull.Value
                         Else
-                            dr(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)) = newPrimaryDirLineGUID
+                            dr(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)) = newPrimaryDirLineGUID
                         End If
                     Next
                     DoUpdateWithoutDisplay(dt, Transaction)
@@ -487,9 +487,9 @@ Public Class DirectoryLine
 
                         Cmd.Parameters(0).Value = guidToDel
                         Dim dt As DataTable = db.FillDataTable(Cmd, tbl_NumPlanListing, False, False)
-                        If IsDataTableWithRows(dt) Then
+                        If ADOMod.IsDataTableWithRows(dt) Then
                             ' Only the date part of the local time is stored.
-                            dt.Rows(0)(numPlanListSchema.Fn(Common.Schema.NumberPlanListing.Fields.DateDeleted)) = Now.Date
+                            dt.Rows(0)(numPlanListSchema.Fn(Common.Schema.NumberPlanListing.Fields.Date_Last_Deleted)) = Now.Date
                             DoUpdateWithoutDisplay(dt, Transaction)
                         End If
                     End If
@@ -570,7 +570,7 @@ Public Class DirectoryLine
         Dim numPlanSchema As New Common.Schema.NumberPlanListing
         rtnValue = CType(ExecuteScalarByRecord(daoHelper,
                                                numPlanSchema.TableName,
-                                               CAIRS.Common.Schema.NumberPlanListing.Fields.DirectoryNumber.ToString,
+                                               CAIRS.Common.Schema.NumberPlanListing.Fields.Directory_Number.ToString,
                                                directoryLineNumberPlanListingGuid, "GUID", False), String)
 
         Return rtnValue
@@ -581,12 +581,12 @@ Public Class DirectoryLine
         Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(db)
         Dim schema As New Common.Schema.DirectoryLine
 
-        cmdBuilder.AddRawSQLText($"UPDATE {schema.TableName} SET {schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)} = ")
-        cmdBuilder.AddSQLParameter(schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), DBNull.Value, DbType.Guid)
+        cmdBuilder.AddRawSQLText($"UPDATE {schema.TableName} SET {schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)} = ")
+        cmdBuilder.AddSQLParameter(schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), DBNull.Value, DbType.Guid)
         ' Clears self-references. A line naming itself as primary would fail every
         ' "PrimaryDirectoryLineGUID is null" test and would be treated as a secondary. This
         ' runs outside any transaction.
-        cmdBuilder.AddRawSQLText($" WHERE {schema.Fn(Common.Schema.DirectoryLine.Fields.GUID)} = {schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)}")
+        cmdBuilder.AddRawSQLText($" WHERE {schema.Fn(Common.Schema.DirectoryLine.Fields.GUID)} = {schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)}")
 
         Dim cmd = cmdBuilder.BuildDbCommand(True)
         db.DB.ExecuteNonQuery(cmd)
@@ -615,8 +615,8 @@ Public Class DirectoryLine
             Dim dlSchema As New Common.Schema.DirectoryLine
             Dim cmdBldr As New DAOHelper.DAOCommandBuilder(db)
             ' First, every other line with the same number is pointed at the chosen line.
-            cmdBldr.AddRawSQLText($"UPDATE {dlSchema.TableName} SET {dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)}=")
-            cmdBldr.AddSQLParameter(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), dirLineGUID, DbType.Guid)
+            cmdBldr.AddRawSQLText($"UPDATE {dlSchema.TableName} SET {dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)}=")
+            cmdBldr.AddSQLParameter(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), dirLineGUID, DbType.Guid)
             cmdBldr.AddRawSQLText(" WHERE ")
             cmdBldr.AddSQLExpression(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID), "=", numPlanGuid, DbType.Guid)
             cmdBldr.AddRawSQLText(" AND ")
@@ -629,8 +629,8 @@ Public Class DirectoryLine
 
             cmdBldr = New DAOHelper.DAOCommandBuilder(db)
             ' Then the chosen line's own link is cleared, which makes it the primary.
-            cmdBldr.AddRawSQLText($"UPDATE {dlSchema.TableName} SET {dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)}=")
-            cmdBldr.AddSQLParameter(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), DBNull.Value, DbType.Guid)
+            cmdBldr.AddRawSQLText($"UPDATE {dlSchema.TableName} SET {dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)}=")
+            cmdBldr.AddSQLParameter(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), DBNull.Value, DbType.Guid)
             cmdBldr.AddRawSQLText(" WHERE ")
             cmdBldr.AddSQLExpression(dlSchema.Fn(Common.Schema.DirectoryLine.Fields.GUID), "=", dirLineGUID, DbType.Guid)
             cmd = cmdBldr.BuildDbCommand(True)
@@ -660,7 +660,7 @@ Public Class DirectoryLine
         Display.Properties.ColumnVisible(directoryLineTable.Columns("Appearance_Type"), True) = True
         Display.Properties.ColumnReadOnly(directoryLineTable.Columns("Appearance_Type")) = True
 
-        Dim sCol As String = Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID.ToString
+        Dim sCol As String = Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID.ToString
 
         'create a filter for the non-null parents
         Dim vw As New DataView(directoryLineTable)
@@ -703,7 +703,7 @@ Public Class DirectoryLine
         Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmd1 As New DAOHelper.DAOCommandBuilder(daoHelper)
         cmd1.AddRawSQLText("SELECT GUID FROM " & dlSchema.TableName & " WHERE ")
-        cmd1.AddSQLExpression(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID.ToString, "=", dirLineGuid, DbType.Guid)
+        cmd1.AddSQLExpression(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID.ToString, "=", dirLineGuid, DbType.Guid)
 
         Dim cmd As Data.Common.DbCommand = cmd1.BuildDbCommand(True)
         Dim val As Object = daoHelper.DB.ExecuteScalar(cmd)
@@ -731,7 +731,7 @@ Public Class DirectoryLine
             ' Column names are the table name followed by GUID, so a table named X gives the
             ' column XGUID.
             builder.AddRawSQLText("SELECT " & setMain.TableName & "GUID, " & dirLine.TableName & "GUID FROM " & viewButton.ViewName & " WHERE ")
-            builder.AddSQLExpression(dirLine.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), "=", dirLineGuid, DbType.Guid)
+            builder.AddSQLExpression(dirLine.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), "=", dirLineGuid, DbType.Guid)
 
             Dim cmd As System.Data.Common.DbCommand = builder.BuildDbCommand(True)
 
@@ -804,7 +804,7 @@ Public Class DirectoryLine
         'is in the directory number table.
         cmdBuilder.AddRawSQLText(", " & viewDirLineBySiteAndSwitchSchema.Fn(CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.GUID, True) & ", ")
         'we use the actualGUID of the directory number to link the record say if the person pointed at the correct directory number in the wrong switch.
-        cmdBuilder.AddRawSQLText(numPlanListingSchema.Fn(CAIRS.Common.Schema.NumberPlanListing.Fields.DirectoryNumber, True) & " AS ActualNumber FROM ")
+        cmdBuilder.AddRawSQLText(numPlanListingSchema.Fn(CAIRS.Common.Schema.NumberPlanListing.Fields.Directory_Number, True) & " AS ActualNumber FROM ")
         cmdBuilder.AddRawSQLText(setmainSchema.TableName & " INNER JOIN " & setMainDirLineViewSchema.ViewName & " ON " & setmainSchema.Fn(CAIRS.Common.Schema.SetMain.Fields.GUID, True))
         cmdBuilder.AddRawSQLText(" = " & setMainDirLineViewSchema.Fn(CAIRS.Common.Schema.View.SetMainToDirectoryLine.Fields.SetMainGUID, True) & " INNER JOIN ")
         cmdBuilder.AddRawSQLText(dirLineSchema.TableName & " ON " & setMainDirLineViewSchema.Fn(CAIRS.Common.Schema.View.SetMainToDirectoryLine.Fields.DirectoryLineGUID, True))
@@ -919,11 +919,11 @@ Public Class DirectoryLine
 
         cmdBilder.AddRawSQLText($"SELECT {Schema.Fn(Common.Schema.DirectoryLine.Fields.GUID)},")
         cmdBilder.AddRawSQLText($"{Schema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)} FROM {Schema.TableName} dl WHERE ")
-        cmdBilder.AddRawSQLText($"dl.{Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)} IS NOT NULL AND dl.")
+        cmdBilder.AddRawSQLText($"dl.{Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)} IS NOT NULL AND dl.")
 
         cmdBilder.AddRawSQLText($"{Schema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)} <> (SELECT {Schema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)}")
         cmdBilder.AddRawSQLText($" FROM {Schema.TableName} WHERE {Schema.Fn(Common.Schema.DirectoryLine.Fields.GUID)} = dl.")
-        cmdBilder.AddRawSQLText($"{Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID)})")
+        cmdBilder.AddRawSQLText($"{Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID)})")
 
 
         Dim cmd As Data.Common.DbCommand = cmdBilder.BuildDbCommand(True)
@@ -940,7 +940,7 @@ Public Class DirectoryLine
             cmdBuilder.AddRawSQLText($"SELECT {Schema.Fn(Common.Schema.DirectoryLine.Fields.GUID)} FROM {Schema.TableName} WHERE ")
             cmdBuilder.AddSQLExpression(Schema.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID), "=", appearanceNumberPlanListingGUID, DbType.Guid)
             cmdBuilder.AddRawSQLText($" AND ")
-            cmdBuilder.AddSQLExpression(Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), " IS ", DBNull.Value, DbType.Guid)
+            cmdBuilder.AddSQLExpression(Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), " IS ", DBNull.Value, DbType.Guid)
             Dim cmd1 As Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
             Dim objPrimaryDirLineGUID As Object = db.DB.ExecuteScalar(cmd1)
 
@@ -952,7 +952,7 @@ Public Class DirectoryLine
             'where clause --> DirectoryLineGUID = objDirectoryLineGUID      
             cmdBuilder = New DAOHelper.DAOCommandBuilder(db)
             cmdBuilder.AddRawSQLText($"UPDATE {Schema.TableName} SET ")
-            cmdBuilder.AddSQLExpression(Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), "=", objPrimaryDirLineGUID, DbType.Guid)
+            cmdBuilder.AddSQLExpression(Schema.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), "=", objPrimaryDirLineGUID, DbType.Guid)
             cmdBuilder.AddRawSQLText($" WHERE ")
             cmdBuilder.AddSQLExpression(Schema.Fn(Common.Schema.DirectoryLine.Fields.GUID), "=", appearanceDirectoryLineGUID, DbType.Guid)
 
@@ -984,7 +984,7 @@ Public Class DirectoryLine
             ' reassign ends up as a primary rather than keeping a stale link. This update and
             ' the cursor share one transaction, so a failure rolls back both.
             builder.AddRawSQLText("UPDATE " & dirLine.TableName & " SET ")
-            builder.AddSQLExpression(dirLine.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID), "=", DBNull.Value, DbType.Guid)
+            builder.AddSQLExpression(dirLine.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), "=", DBNull.Value, DbType.Guid)
             Dim cmd1 As Data.Common.DbCommand = builder.BuildDbCommand(True)
             cmd1.Connection = cnx
             cmd1.Transaction = tx
@@ -1021,7 +1021,7 @@ Public Class DirectoryLine
 											{setType.TableName} ON {setMain.Fn(Common.Schema.SetMain.Fields.SetTypeGUID, True)} = {setType.Fn(Common.Schema.SetType.Fields.GUID, True)}  INNER JOIN
 											{setTypeBySwitchType.TableName} ON {setType.Fn(Common.Schema.SetType.Fields.GUID, True)}=  {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True)}  INNER JOIN
 											{numberPlanListing.TableName} ON {dirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, True)}  = {numberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, True)}  INNER JOIN
-											{switchs.TableName} ON  {setMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, True)}  = {switchs.Fn(Common.Schema.Switch.Fields.GUID, True)} AND {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchTypeGUID, True)} = {switchs.Fn(Common.Schema.Switch.Fields.SwitchTypeGUID, True)}  INNER JOIN
+											{switchs.TableName} ON  {setMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, True)}  = {switchs.Fn(Common.Schema.Switch.Fields.GUID, True)} AND {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchTypeGUID, True)} = {switchs.Fn(Common.Schema.Switch.Fields.Switch_Type, True)}  INNER JOIN
 												 (SELECT {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID)}, MIN({setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.PATNumberPlanButtonNumber)}) AS LowestButtonNumberOnSet
 												   FROM {setTypeVirtualButton.TableName}
 												   GROUP BY  {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID)}) AS derivedSetTypeVirtButton ON 
@@ -1032,7 +1032,7 @@ Public Class DirectoryLine
 
 				IF @PrimaryDirLineGUID IS NOT NULL
 				Update {dirLine.TableName}
-				Set {dirLine.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID, True)}= @PrimaryDirLineGUID
+				Set {dirLine.Fn(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID, True)}= @PrimaryDirLineGUID
 				Where {dirLine.Fn(Common.Schema.DirectoryLine.Fields.GUID, True)} <> @PrimaryDirLineGUID and {dirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, True)}  = @NumberPlanListingGUID 
 				
 				Set @PrimaryDirLineGUID = NULL
@@ -1081,7 +1081,7 @@ Public Class DirectoryLine
         cmdBldr.AddRawSQLText("SELECT GUID FROM " & dlSchema.TableName & " WHERE ")
         cmdBldr.AddSQLExpression(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID.ToString, "=", dlGuid, DbType.Guid)
         cmdBldr.AddRawSQLText(" AND ")
-        cmdBldr.AddSQLExpression(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineGUID.ToString, " IS ", DBNull.Value, DbType.Guid)
+        cmdBldr.AddSQLExpression(Common.Schema.DirectoryLine.Fields.PrimaryDirectoryLineListingGUID.ToString, " IS ", DBNull.Value, DbType.Guid)
 
         Dim cmd As Data.Common.DbCommand = cmdBldr.BuildDbCommand(True)
         Dim objDirLineGuid As Object = daoHlpr.DB.ExecuteScalar(cmd)

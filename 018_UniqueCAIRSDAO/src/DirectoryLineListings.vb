@@ -19,7 +19,7 @@ Public Class DirectoryLineListings
         helper.Displays.List = "DirectoryLineListings.List"
 
         ' Child lists are scoped to a parent through NumberPlanListingGUID.
-        helper.ParentGuidFieldName = CType(Common.Schema.DirectoryLineListings.Fields.NumberPlanListingGUID, Common.Schema.DirectoryLineListings.Fields).ToString
+        helper.ParentGuidFieldName = CType(Common.Schema.DirectoryLineListings.Fields.DirectoryLineGUID, Common.Schema.DirectoryLineListings.Fields).ToString
 
         Return helper
     End Function

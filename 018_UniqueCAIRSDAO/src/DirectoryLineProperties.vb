@@ -127,8 +127,8 @@ Public Class DirectoryLineProperties
         If IsDatasetWithRows(ds) Then
             ' These columns are added only when rows came back. ChangeCOSInSwitch fills them per
             ' row, and ChangeCOSInDB reads them after the switch script succeeds.
-            ds.Tables(0).Columns.Add(Schema.DirectoryLineProperties.Fields.ClassOfService.ToString, GetType(System.Guid))
-            ds.Tables(0).Columns.Add(Schema.DirectoryLineProperties.Fields.ClassOfServiceNameGuid.ToString, GetType(System.Guid))
+            ds.Tables(0).Columns.Add(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString, GetType(System.Guid))
+            ds.Tables(0).Columns.Add(Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString, GetType(System.Guid))
         End If
 
 
@@ -254,8 +254,8 @@ Public Class DirectoryLineProperties
                 ' These values go into the row's extra columns before the script starts, because
                 ' ChangeCOSInDB reads them back from this same row on success. If they are not
                 ' set, the New Guid conversions there fail.
-                setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfServiceNameGuid.ToString) = newClassOfServiceNameGuid
-                setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfService.ToString) = newClassOfServiceGuid
+                setMngtRecord(Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString) = newClassOfServiceNameGuid
+                setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString) = newClassOfServiceGuid
 
             Else
                 LogError("COS change for " & dn & " failed", "Attempted change Class Of Service on " & dn & " failed.  The Class of Service Name is not correctly setup on the " & setMngtRecord(Schema.View.SetManagementList.Fields.SwitchName.ToString).ToString & " switch. Go into the switch and setup the Class of Services.")
@@ -335,40 +335,40 @@ Public Class DirectoryLineProperties
     Private Function FillScriptParameters(ByVal scriptParams As DataTable, ByVal setMngtRecord As DataRow, ByVal switchRequest As Guid, ByVal switchType As DTO.Table.Switch.SwitchType, ByVal newClassOfServcie As String) As DataTable
         Dim switchRequestParmSchema As New Common.Schema.SwitchRequestParameter
         Dim scriptParamters As New DataTable
-        scriptParamters.Columns.AddRange(New DataColumn() {New DataColumn(Common.Schema.SwitchRequestParameter.Fields.SwitchRequestGuid.ToString, GetType(System.Guid)), _
-                                                      New DataColumn(Common.Schema.SwitchRequestParameter.Fields.Name.ToString, GetType(System.String)), _
-                                                      New DataColumn(Common.Schema.SwitchRequestParameter.Fields.Value.ToString, GetType(System.String))})
+        scriptParamters.Columns.AddRange(New DataColumn() {New DataColumn(Common.Schema.SwitchRequestParameter.Fields.RequestGUID.ToString, GetType(System.Guid)), _
+                                                      New DataColumn(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString, GetType(System.String)), _
+                                                      New DataColumn(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString, GetType(System.String))})
 
         Dim row As DataRow = scriptParamters.NewRow
 
         'SwitchRequestGuid 
-        row(Common.Schema.SwitchRequestParameter.Fields.SwitchRequestGuid.ToString) = switchRequest
+        row(Common.Schema.SwitchRequestParameter.Fields.RequestGUID.ToString) = switchRequest
         'Name
-        row(Common.Schema.SwitchRequestParameter.Fields.Name.ToString) = "LEN"
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "LEN"
         'Value
-        row(Common.Schema.SwitchRequestParameter.Fields.Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.LineEquip.ToString).ToString
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.LineEquip.ToString).ToString
         scriptParamters.Rows.Add(row)
 
         row = scriptParamters.NewRow
 
         'Add Name/Value    "Class_Of_Service","ClassOfServiceValuehere1"
         'SwitchRequestGuid 
-        row(Common.Schema.SwitchRequestParameter.Fields.SwitchRequestGuid.ToString) = switchRequest
+        row(Common.Schema.SwitchRequestParameter.Fields.RequestGUID.ToString) = switchRequest
         'Name
-        row(Common.Schema.SwitchRequestParameter.Fields.Name.ToString) = "Class_Of_Service"
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "Class_Of_Service"
         'Value
-        row(Common.Schema.SwitchRequestParameter.Fields.Value.ToString) = newClassOfServcie
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = newClassOfServcie
         scriptParamters.Rows.Add(row)
 
         row = scriptParamters.NewRow
 
         'Add Name/Value    "SetType","1"
         'SwitchRequestGuid 
-        row(Common.Schema.SwitchRequestParameter.Fields.SwitchRequestGuid.ToString) = switchRequest
+        row(Common.Schema.SwitchRequestParameter.Fields.RequestGUID.ToString) = switchRequest
         'Name
-        row(Common.Schema.SwitchRequestParameter.Fields.Name.ToString) = "SetType"
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "SetType"
         'Value
-        row(Common.Schema.SwitchRequestParameter.Fields.Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.SetType.ToString).ToString
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.SetType.ToString).ToString
         scriptParamters.Rows.Add(row)
 
         ' Only SL100 and CS2100 receive the button position, which matches the switch types that
@@ -378,11 +378,11 @@ Public Class DirectoryLineProperties
 
             'Add Name/Value                                  "BtnPos","1"
             'SwitchRequestGuid 
-            row(Common.Schema.SwitchRequestParameter.Fields.SwitchRequestGuid.ToString) = switchRequest
+            row(Common.Schema.SwitchRequestParameter.Fields.RequestGUID.ToString) = switchRequest
             'Name
-            row(Common.Schema.SwitchRequestParameter.Fields.Name.ToString) = "BtnPos"
+            row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "BtnPos"
             'Value
-            row(Common.Schema.SwitchRequestParameter.Fields.Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.BtnPos.ToString).ToString
+            row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.BtnPos.ToString).ToString
             scriptParamters.Rows.Add(row)
         End If
 
@@ -490,16 +490,16 @@ Public Class DirectoryLineProperties
         Dim DBCmd As DbCommand
         Dim updateCount As Integer
         Dim dirLineProp As New Common.Schema.DirectoryLineProperties
-        Dim ClassOfServie As Guid = New Guid(setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfService.ToString).ToString)
-        Dim ClassOfServiceNameGuid As Guid = New Guid(setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfServiceNameGuid.ToString).ToString)
+        Dim ClassOfServie As Guid = New Guid(setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString).ToString)
+        Dim ClassOfServiceNameGuid As Guid = New Guid(setMngtRecord(Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString).ToString)
 
         'Build Command text
         DBCB.AddRawSQLText("Update " & dirLineProp.TableName)
         DBCB.AddRawSQLText(" SET ")
 
-        DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ClassOfService, False), "=", ClassOfServie, DbType.Guid)
+        DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID, False), "=", ClassOfServie, DbType.Guid)
         DBCB.AddRawSQLText(" , ")
-        DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceNameGuid, False), "=", ClassOfServiceNameGuid, DbType.Guid)
+        DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.COSNameGUID, False), "=", ClassOfServiceNameGuid, DbType.Guid)
         DBCB.AddRawSQLText(" WHERE ")
         DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DirLinePropGUID, False), "=", CType(setMngtRecord(Schema.View.SetManagementList.Fields.DirLinePropGUID.ToString), Guid), DbType.Guid)
 

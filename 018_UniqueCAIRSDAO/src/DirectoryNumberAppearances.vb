@@ -13,7 +13,7 @@ Public Class DirectoryNumberAppearances
 
         Dim viewSchema As New Schema.View.DirectoryNumberAppearances
 
-        base.PrimarySortField = viewSchema.FN(Schema.View.DirectoryNumberAppearances.Fields.SwitchName, False)
+        base.PrimarySortField = viewSchema.FN(Schema.View.DirectoryNumberAppearances.Fields.SwitchGUID, False)
 
 		base.SourceSchema = viewSchema
 
@@ -21,7 +21,7 @@ Public Class DirectoryNumberAppearances
 		base.Displays.List = "DirectoryNumberAppearances.List"
 		' The parent key here is the line's directory number, not a GUID, so appearances are
 		' listed per number.
-		base.ParentGuidFieldName = viewSchema.FN(Schema.View.DirectoryNumberAppearances.Fields.Line_DirectoryNumber, False)
+		base.ParentGuidFieldName = viewSchema.FN(Schema.View.DirectoryNumberAppearances.Fields.Directory_Number, False)
 
 		Return base
 

@@ -10,8 +10,8 @@ Public Class DirectoryOfficial
         Dim base As New DAOBase.DAOBaseHelper(New Common.Actions.DirectoryOfficial, "DirectoryOfficial")
 
         ' Entries are sorted by last name, then first name.
-        base.PrimarySortField = CType(Common.Schema.View.DirectoryOfficial.Fields.LastName, Common.Schema.View.DirectoryOfficial.Fields).ToString
-        base.SecondarySortField = CType(Common.Schema.View.DirectoryOfficial.Fields.FirstName, Common.Schema.View.DirectoryOfficial.Fields).ToString
+        base.PrimarySortField = CType(Common.Schema.View.DirectoryOfficial.Fields.Last_Name, Common.Schema.View.DirectoryOfficial.Fields).ToString
+        base.SecondarySortField = CType(Common.Schema.View.DirectoryOfficial.Fields.First_Name, Common.Schema.View.DirectoryOfficial.Fields).ToString
 
         base.SourceSchema = New Common.Schema.View.DirectoryOfficial
 

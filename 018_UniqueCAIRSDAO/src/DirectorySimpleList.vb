@@ -39,7 +39,7 @@ Public Class DirectorySimpleList
     Private Sub Do_PublishedListOnly(ByVal p_modelState As ModelState)
         Dim searchGroup As New Search.Group(Search.SearchOperator.AND)
 
-        Dim i As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Publish, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
+        Dim i As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Publishing, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
                         "=", Common.Schema.DirectoryLine.Publish_Options.Public, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
 
         searchGroup.AddItemToSearch(i)
@@ -55,11 +55,11 @@ Public Class DirectorySimpleList
     Private Sub Do_ActivePublishedListOnly(ByVal p_modelState As ModelState)
         Dim searchGroup As New Search.Group(Search.SearchOperator.AND)
 
-        Dim publishItem As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Publish, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
+        Dim publishItem As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Publishing, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
                         "=", Common.Schema.DirectoryLine.Publish_Options.Public, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
 
         Dim statusItem As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Status, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
-                        "=", Common.Schema.DirectoryLine.Status.Active, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
+                        "=", DTO.Table.DirectoryLine.Status.Active, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
 
         searchGroup.AddItemToSearch(publishItem)
         searchGroup.AddItemToSearch(statusItem)

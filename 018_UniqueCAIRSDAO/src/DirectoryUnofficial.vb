@@ -10,8 +10,8 @@ Public Class DirectoryUnofficial
         Dim base As New DAOBase.DAOBaseHelper(New Common.Actions.DirectoryUnofficial, "DirectoryUnofficial")
 
         ' Entries are sorted by last name, then first name, as in the official directory.
-        base.PrimarySortField = CType(Common.Schema.View.DirectoryUnofficial.Fields.LastName, Common.Schema.View.DirectoryUnofficial.Fields).ToString
-        base.SecondarySortField = CType(Common.Schema.View.DirectoryUnofficial.Fields.FirstName, Common.Schema.View.DirectoryUnofficial.Fields).ToString
+        base.PrimarySortField = CType(Common.Schema.View.DirectoryUnofficial.Fields.Last_Name, Common.Schema.View.DirectoryUnofficial.Fields).ToString
+        base.SecondarySortField = CType(Common.Schema.View.DirectoryUnofficial.Fields.First_Name, Common.Schema.View.DirectoryUnofficial.Fields).ToString
 
         base.SourceSchema = New Common.Schema.View.DirectoryUnofficial
 

@@ -1328,14 +1328,14 @@ Public Class DisplayBuilder
     If dtDisplay.Columns.Contains("VisibleToUser") Then
       orVisibleToUser = dtDisplay.Columns("VisibleToUser").Ordinal
     End If
-    Dim orWidth As Integer = dtDisplay.Columns(Common.Schema.BaseDisplayCustomization.Fields.ColumnWidth.ToString).Ordinal
-    Dim orFldNameInView As Integer = dtDisplay.Columns(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)).Ordinal
+    Dim orWidth As Integer = dtDisplay.Columns(Common.Schema.BaseDisplayCustomization.Fields.Column_Width.ToString).Ordinal
+    Dim orFldNameInView As Integer = dtDisplay.Columns(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
     Dim orReadOnly As Integer = dtDisplay.Columns(dcConfigSchema.FnReadOnly).Ordinal
     Dim orVisible As Integer = dtDisplay.Columns(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
 
     Dim orIsHiddenInSearch As Integer = -1
-    If dtDisplay.Columns.Contains(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.IsHiddenInSearch)) Then
-      orIsHiddenInSearch = dtDisplay.Columns(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.IsHiddenInSearch)).Ordinal
+    If dtDisplay.Columns.Contains(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.Hidden_In_Search)) Then
+      orIsHiddenInSearch = dtDisplay.Columns(dcConfigSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.Hidden_In_Search)).Ordinal
     End If
     'Set the field properties for each field in the dataset.
     For Each dc As DataColumn In dtFields.Columns
@@ -1481,8 +1481,8 @@ Public Class DisplayBuilder
     If dtCustomDisplay.Columns.Contains(dcProfDispField.FnAdditional(Common.Schema.ProfileDisplayField.AdditionalFields.ProfileGUID)) Then
       ordProfileGUID = dtCustomDisplay.Columns(dcProfDispField.FnAdditional(Common.Schema.ProfileDisplayField.AdditionalFields.ProfileGUID)).Ordinal
     End If
-    Dim ordFieldNameInView As Integer = dtCustomDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)).Ordinal
-    Dim ordColumnWidth As Integer = dtCustomDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnWidth)).Ordinal
+    Dim ordFieldNameInView As Integer = dtCustomDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
+    Dim ordColumnWidth As Integer = dtCustomDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
     Dim htFldNames As New Dictionary(Of String, DataRow)
     'put all fields into a hashtable where fldName==dataRow reference
     For Each dr As DataRow In dtCustomDisplay.Rows
@@ -1492,8 +1492,8 @@ Public Class DisplayBuilder
     Next
 
     Dim htFldNamesDisplay As New Dictionary(Of String, DataRow)
-    Dim ordFieldNameInViewDisplayCode As Integer = dtCodeDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)).Ordinal
-    Dim ordColumnWidthDisplayCode As Integer = dtCodeDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnWidth)).Ordinal
+    Dim ordFieldNameInViewDisplayCode As Integer = dtCodeDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
+    Dim ordColumnWidthDisplayCode As Integer = dtCodeDisplay.Columns(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
     For Each dr As DataRow In dtCodeDisplay.Rows
       fieldName = CStr(dr(ordFieldNameInViewDisplayCode))
       htFldNamesDisplay.Add(fieldName, dr)
@@ -1505,7 +1505,7 @@ Public Class DisplayBuilder
       If Not htFldNames.TryGetValue(fieldName, customField) Then
         Dim CustomFieldRow As DataRow = dtCustomDisplay.NewRow
         CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.DisplayKey)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.DisplayKey))
-        CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView))
+        CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name))
         CustomFieldRow(dcCustom.FnReadOnly) = dr(dcCustom.FnReadOnly)
         CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible))
         CustomFieldRow(ordColumnWidth) = dr(ordColumnWidthDisplayCode)
@@ -1594,7 +1594,7 @@ Public Class DisplayBuilder
 
     ' put table in hashtable format to speed up the lookup in the next loop
     Dim htUserDisp As New Hashtable
-    Dim ordFldName As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)).Ordinal
+    Dim ordFldName As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
     Dim fieldName As String
     'load the hash table
     For Each dr As DataRow In dtUserDisplay.Rows
@@ -1608,17 +1608,17 @@ Public Class DisplayBuilder
     Next
     'Loop through each column
     Dim dcCurrentDisplay As New Common.Schema.DisplayCustomization
-    Dim ordFldNameDisplay As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)).Ordinal
+    Dim ordFldNameDisplay As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
 
     Dim ordSeqNumber As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID)).Ordinal
-    Dim ordColWidth As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnWidth)).Ordinal
+    Dim ordColWidth As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
 
     Dim ordReadOnly As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.FnReadOnly).Ordinal
     Dim ordVisible2 As Integer = dtCurrentDisplay.Columns("VisibleToUser").Ordinal
 
     Dim ordSeqNumberClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID)).Ordinal
     Dim ordVisibleClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
-    Dim ordColWidthClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnWidth)).Ordinal
+    Dim ordColWidthClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
 
     Dim ordVisibleToUser As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.AdditionalField1)).Ordinal
     Dim ordVisibleToUserClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.AdditionalField1)).Ordinal
@@ -1856,7 +1856,7 @@ Public Class DisplayBuilder
           sqlBuilder.AddRawSQLText(SourceTableName)
           sqlBuilder.AddRawSQLText(".")
         End If
-        strFieldName = CStr(dr(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.FieldNameInView)))
+        strFieldName = CStr(dr(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)))
         sqlBuilder.AddRawSQLText(strFieldName)
         ' Sort fields already selected are removed by their upper-case name, and the rest are
         ' appended so the query can order by them. Example: display fields Name and Code with

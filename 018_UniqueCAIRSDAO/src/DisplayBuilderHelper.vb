@@ -175,7 +175,7 @@ Public Class DisplayBuilderHelper
             ' when several are flagged the last one read wins.
             If CBool(drProfile(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.[Default], False))) Then
                 userProfileExists = True
-                Dim displayGroupGuid As New Guid(drProfile(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields._UserProfileGroupGUID, False)).ToString())
+                Dim displayGroupGuid As New Guid(drProfile(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.ProfileGUID, False)).ToString())
                 builder = New DisplayBuilder(daoHelper, displayKey, displayGroupGuid)
             End If
         Next
@@ -212,12 +212,12 @@ Public Class DisplayBuilderHelper
             .AddNoLock()
 
             .AddRawSQLText(" ON ")
-            .AddRawSQLText(profileGroup.SQLJoin(CAIRS.Common.Schema.ProfileDisplayGroup.Fields._UserProfileGroupGUID, "=", userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields._ProfileGUID, True)))
+            .AddRawSQLText(profileGroup.SQLJoin(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.ProfileGUID, "=", userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields.ProfileGUID, True)))
 
             .AddRawSQLText(" WHERE ")
-            .AddSQLExpression(userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields._UserGUID, False), "=", userGUID, System.Data.DbType.Guid)
+            .AddSQLExpression(userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields.UserGUID, False), "=", userGUID, System.Data.DbType.Guid)
             .AddRawSQLText(" AND ")
-            .AddSQLExpression(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields._DisplayKey, False), "=", displayKey, System.Data.DbType.String)
+            .AddSQLExpression(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.DisplayKey, False), "=", displayKey, System.Data.DbType.String)
 
             ' Rows are ordered by Default ascending, so flagged rows come after unflagged
             ' ones, and the loop above keeps the last of them.
@@ -252,12 +252,12 @@ Public Class DisplayBuilderHelper
             .AddNoLock()
 
             .AddRawSQLText(" ON ")
-            .AddRawSQLText(profileGroup.SQLJoin(CAIRS.Common.Schema.ProfileDisplayGroup.Fields._UserProfileGroupGUID, "=", subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields._GUID_Profile, True)))
+            .AddRawSQLText(profileGroup.SQLJoin(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.ProfileGUID, "=", subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields._GUID_Profile, True)))
 
             .AddRawSQLText(" WHERE ")
-            .AddSQLExpression(subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields._GUID, False), "=", subscriberGUID, System.Data.DbType.Guid)
+            .AddSQLExpression(subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields.GUID, False), "=", subscriberGUID, System.Data.DbType.Guid)
             .AddRawSQLText(" AND ")
-            .AddSQLExpression(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields._DisplayKey, False), "=", displayKey, System.Data.DbType.String)
+            .AddSQLExpression(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.DisplayKey, False), "=", displayKey, System.Data.DbType.String)
         End With
 
         Return commandBuilder.BuildDbCommand(True)
@@ -369,7 +369,7 @@ Public Class DisplayBuilderHelper
             Else
                 ' Rows of every changed state in dtSet are sent to the database here.
                 dbAdapter.SelectCommand.Transaction = tr
-                Dim pi As ProcessInfo = Manager.StartDiagnostic(ModelData, dbCommand, "Update from select query")
+                Dim pi As Diagnostic.ProcessInfo = Manager.StartDiagnostic(ModelData, dbCommand, "Update from select query")
                 intRowsAffected = dbAdapter.Update(dtSet)
                 Manager.StopDiagnostic(ModelData, pi)
             End If

@@ -10,7 +10,7 @@ Public Class DistributionGroup : Inherits DAOBase
     Private Shared Function Settings() As DAOBaseHelper
         m_actionClass = New Common.Actions.DistributionGroup
         Dim result As New DAOBaseHelper(m_actionClass, "")
-        result.SourceSchema = New Schema.AutomaticCallDistributionGroup
+        result.SourceSchema = New Common.Schema.AutomaticCallDistributionGroup
         result.Displays.InsertUpdate = "AutomaticCallDistributionGroup.InsertUpdate"
         result.Displays.ListClass = m_actionClass.DisplayList
         Return result
@@ -44,14 +44,14 @@ Public Class DistributionGroup : Inherits DAOBase
         Dim helper As New DAOHelper(Nothing)
 
         Dim cb As New DAOHelper.DAOCommandBuilder(helper)
-        Dim acdMemberSchema As New Schema.AutomaticCallDistributionMember
+        Dim acdMemberSchema As New Common.Schema.AutomaticCallDistributionMember
         'Remove the flag for primary from the others in this group
         cb.AddRawSQLText("UPDATE ")
         cb.AddRawSQLText(acdMemberSchema.TableName)
         cb.AddRawSQLText(" SET ")
-        cb.AddSQLExpression(acdMemberSchema.Fn(AutomaticCallDistributionMember.Fields.IsPrimary), "=", False, DbType.Boolean)
+        cb.AddSQLExpression(acdMemberSchema.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.IsPrimary), "=", False, DbType.Boolean)
         cb.AddRawSQLText(" WHERE ")
-        cb.AddSQLExpression(acdMemberSchema.Fn(AutomaticCallDistributionMember.Fields.AcdGuid), "=", groupGUId, DbType.Guid)
+        cb.AddSQLExpression(acdMemberSchema.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.AcdGuid), "=", groupGUId, DbType.Guid)
 
         Dim cmd As System.Data.Common.DbCommand = cb.BuildDbCommand(True)
 
@@ -63,9 +63,9 @@ Public Class DistributionGroup : Inherits DAOBase
         cb.AddRawSQLText("UPDATE ")
         cb.AddRawSQLText(acdMemberSchema.TableName)
         cb.AddRawSQLText(" SET ")
-        cb.AddSQLExpression(acdMemberSchema.Fn(AutomaticCallDistributionMember.Fields.IsPrimary), "=", True, DbType.Boolean)
+        cb.AddSQLExpression(acdMemberSchema.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.IsPrimary), "=", True, DbType.Boolean)
         cb.AddRawSQLText(" WHERE ")
-        cb.AddSQLExpression(acdMemberSchema.Fn(AutomaticCallDistributionMember.Fields.GUID), "=", pkey, DbType.Guid)
+        cb.AddSQLExpression(acdMemberSchema.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.GUID), "=", pkey, DbType.Guid)
 
         cmd = cb.BuildDbCommand(True)
 

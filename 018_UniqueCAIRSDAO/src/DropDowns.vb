@@ -128,30 +128,30 @@ Public Class DropDowns
                tblColname = mainTblname & "." & dCol.ColumnName
 
                Select Case tblColname
-                   Case ConfigurationPackage.TblName & "." & ConfigurationPackage.Fields.WorkFlowGUID.ToString
+                   Case Schema.ConfigurationPackage.TblName & "." & Schema.ConfigurationPackage.Fields.WorkFlowGUID.ToString
                        BuildConfigPkgWorkFlowDropDown(dCol.ColumnName)
 
-                   Case BillingAccount.TblName & "." & BillingAccount.Fields.AddressGUID.ToString
+                   Case Schema.BillingAccount.TblName & "." & Schema.BillingAccount.Fields.AddressGUID.ToString
                        BuildAddressDropDown(dCol.ColumnName)
 
-                   Case NumberPlanListing.TblName & "." & NumberPlanListing.Fields.NumberType.ToString,
-                       DirectoryNumberAvailable.TblName & "." & NumberPlanListing.Fields.NumberType.ToString,
-                       NumberPlanRangeOverview.TblName & "." & NumberPlanRangeOverview.Fields.NumberType.ToString
+                   Case Schema.NumberPlanListing.TblName & "." & Schema.NumberPlanListing.Fields.Number_Type.ToString,
+                       DirectoryNumberAvailable.TblName & "." & Schema.NumberPlanListing.Fields.Number_Type.ToString,
+                       Schema.NumberPlanRangeOverview.TblName & "." & Schema.NumberPlanRangeOverview.Fields.Number_Type.ToString
                        BuildDropDownForNumberPlanNumberType(dCol)
                        hasDto = True
 
                    Case User.TblName & "." & User.Fields.SupervisorGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, User.TblName, User.Fields.ID.ToString, User.Fields.FirstName.ToString, User.Fields.LastName.ToString, User.Fields.LoginName.ToString)
+                       BuildDbDropDown(dCol.ColumnName, User.TblName, User.Fields.ID.ToString, User.Fields.First_Name.ToString, User.Fields.Last_Name.ToString, User.Fields.LoginName.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        dCol.Caption = "Supervisor User"
                        hasDto = True
 
-                   Case WorkFlowCustomField.TblName & "." & WorkFlowCustomField.Fields.CustomFieldValue.ToString
+                   Case Schema.WorkFlowCustomField.TblName & "." & Schema.WorkFlowCustomField.Fields.CustomFieldValue.ToString
                        BuildCustomFieldGroup(dCol.ColumnName)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case View.FkmFeatures.TblName & "." & View.FkmFeatures.Fields.FeatureName.ToString
+                   Case View.FkmFeatures.ViewNameShared & "." & View.FkmFeatures.Fields.Feature_Name.ToString
                        ' The custom search group takes precedence over the parent search group.
                        ' The builders throw when the chosen group is Nothing or has no items.
                        If customDropDownSearchGroup IsNot Nothing Then
@@ -162,7 +162,7 @@ Public Class DropDowns
 
                        Display.Properties.ColumnIsDropdown(dCol) = True
 
-                   Case View.FkmFeatures.TblName & "." & View.FkmFeatures.Fields.FeatureCode.ToString
+                   Case View.FkmFeatures.ViewNameShared & "." & View.FkmFeatures.Fields.FeatureCode.ToString
                        If customDropDownSearchGroup IsNot Nothing Then
                            BuildSwitchFeatureCodeDropDown(dCol.ColumnName, customDropDownSearchGroup)
                        Else
@@ -172,19 +172,19 @@ Public Class DropDowns
                        Display.Properties.ColumnIsDropdown(dCol) = True
 
                    Case OrgData.TblName & "." & OrgData.Fields.OrgLevelGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, OrgLevel.TblName, OrgLevel.Fields.LevelGUID.ToString, OrgLevel.Fields.LevelName.ToString)
+                       BuildDbDropDown(dCol.ColumnName, Schema.OrgLevel.TblName, Schema.OrgLevel.Fields.LevelGUID.ToString, Schema.OrgLevel.Fields.LevelName.ToString)
                        Display.Properties.ColumnReadOnly(dCol) = True
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case "Site." & Site.Fields.LevelNumber.ToString
-                       BuildDbDropDown(dCol.ColumnName, SiteLevel.TblName, SiteLevel.Fields.LevelGUID.ToString, SiteLevel.Fields.LevelName.ToString)
+                   Case "Site." & Schema.Site.Fields.LevelNumber.ToString
+                       BuildDbDropDown(dCol.ColumnName, Schema.SiteLevel.TblName, Schema.SiteLevel.Fields.LevelGUID.ToString, Schema.SiteLevel.Fields.Level_Name.ToString)
                        Display.Properties.ColumnReadOnly(dCol) = True
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
                    Case "DirecotyLine.SwitchGUID", "DirectoryLine.SwitchGUID"
-                       BuildDbDropDown(dCol.ColumnName, Switch.TblName, Switch.Fields.GUID.ToString, Switch.Fields.SwitchName.ToString)
+                       BuildDbDropDown(dCol.ColumnName, Switch.TblName, Switch.Fields.GUID.ToString, Switch.Fields.Switch_Name.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
@@ -193,19 +193,19 @@ Public Class DropDowns
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case Site.TblName & "." & Site.Fields.SiteName.ToString
-                       BuildDbDropDown(dCol.ColumnName, Site.TblName, Site.Fields.GUID.ToString, Site.Fields.CapCode.ToString)
+                   Case Schema.Site.TblName & "." & Schema.Site.Fields.Site.ToString
+                       BuildDbDropDown(dCol.ColumnName, Schema.Site.TblName, Schema.Site.Fields.GUID.ToString, Schema.Site.Fields.CapCode.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        Display.Properties.ColumnReadOnly(dCol) = True
                        hasDto = True
 
-                   Case SetTypeBySwitchType.TblName & "." & SetTypeBySwitchType.Fields.ModuleSizeGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, ExpansionModule.TblName, ExpansionModule.Fields.GUID.ToString, ExpansionModule.Fields.ModuleSize.ToString)
+                   Case Schema.SetTypeBySwitchType.TblName & "." & Schema.SetTypeBySwitchType.Fields.ModuleSizeGUID.ToString
+                       BuildDbDropDown(dCol.ColumnName, Schema.ExpansionModule.TblName, Schema.ExpansionModule.Fields.GUID.ToString, Schema.ExpansionModule.Fields.ModuleSize.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case SetType.TblName & "." & SetType.Fields.SetTypeGUID.ToString
-                       BuildDbDropDown_Add_Search(dCol.ColumnName, SetType.TblName, SetType.Fields.GUID.ToString, String.Empty, Nothing, SetType.Fields.Description.ToString)
+                   Case Schema.SetType.TblName & "." & Schema.SetType.Fields.SetTypeGUID.ToString
+                       BuildDbDropDown_Add_Search(dCol.ColumnName, Schema.SetType.TblName, Schema.SetType.Fields.GUID.ToString, String.Empty, Nothing, Schema.SetType.Fields.Description.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
@@ -214,15 +214,15 @@ Public Class DropDowns
                    Case "SubscriberMain.MainSiteGUID", "SubscriberBillingAccountView.MainSiteGUID"
                        Display.Properties.ColumnIsDropdown(dCol) = False
 
-                   Case (New BillingAccountFunding).Fn(BillingAccountFunding.Fields.BillingAccountGUID, True),
-                       (New BillingAccountSiteAssoc).Fn(BillingAccountSiteAssoc.Fields.BillingAccountGUID, True)
+                   Case (New BillingAccountFunding).Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True),
+                       (New BillingAccountSiteAssoc).Fn(Schema.BillingAccountSiteAssoc.Fields.BillingAccountGUID, True)
                        ' These branches read p_modelState.HashTable directly, so they need a
                        ' model state.
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
                            BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
                        End If
 
-                   Case View.SubscriberBillingAccountView.TblName & "." & View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString
+                   Case View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
                            BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
                        Else
@@ -253,11 +253,11 @@ Public Class DropDowns
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case View.WorkOrderHeader.TblName & "." & View.WorkOrderHeader.Fields.WorkFlowGUID.ToString,
-                       View.WorkOrderListView.TblName & "." & View.WorkOrderListView.Fields.WorkFlowName.ToString,
+                   Case View.WorkOrderHeader.ViewNameShared & "." & View.WorkOrderHeader.Fields.WorkFlowGUID.ToString,
+                       View.WorkOrderListView.ViewNameShared & "." & View.WorkOrderListView.Fields.WorkFlowName.ToString,
                        WorkOrderMainWorkCenter.TblName & "." & "WorkFlowGUID"
-                       Dim wf As New WorkFlowMain
-                       BuildDbDropDown(dCol.ColumnName, wf.TableName, WorkFlowMain.Fields.GUID.ToString, WorkFlowMain.Fields.WorkFlowName.ToString)
+                       Dim wf As New Schema.WorkFlowMain
+                       BuildDbDropDown(dCol.ColumnName, wf.TableName, Schema.WorkFlowMain.Fields.GUID.ToString, Schema.WorkFlowMain.Fields.WorkFlowName.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        dCol.Caption = "Work Flow"
                        hasDto = True
@@ -292,52 +292,52 @@ Public Class DropDowns
                        End If
 
 
-                   Case View.Connectivity.TblName & "." & View.Connectivity.Fields.SegmentNumber.ToString
+                   Case View.Connectivity.ViewNameShared & "." & View.Connectivity.Fields.SegmentNumber.ToString
                        ' Cross-connect imports get a joined Assignment, Segment and Circuit list
                        ' keyed by assignment GUID, sorted by circuit then segment number. The
                        ' entry must exist and convert to True.
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
-                           BuildDbJoinDropDown(View.Connectivity.Fields.SegmentNumber.ToString, (New Assignment).Fn(Assignment.Fields.GUID, True), {Common.Schema.Segment.Fields.SegmentNumber.ToString, Circuit.Fields.CircuitNumber.ToString}, New String() {Assignment.TblName, Common.Schema.Segment.TblName, Circuit.TblName}, {
-                               New String() {(New Assignment).Fn(Assignment.Fields.SegmentGUID, True), (New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.GUID, True)},
-                               New String() {(New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.CircuitGUID, True), (New Circuit).Fn(Circuit.Fields.GUID, True)}
-                           }, New String() {Circuit.Fields.CircuitNumber.ToString, Common.Schema.Segment.Fields.SegmentNumber.ToString}, dataValueCaption:="Segment Number")
+                           BuildDbJoinDropDown(View.Connectivity.Fields.SegmentNumber.ToString, (New Assignment).Fn(Schema.Assignment.Fields.GUID, True), {Common.Schema.Segment.Fields.SegmentNumber.ToString, Schema.Circuit.Fields.CircuitNumber.ToString}, New String() {Schema.Assignment.TblName, Common.Schema.Segment.TblName, Schema.Circuit.TblName}, {
+                               New String() {(New Assignment).Fn(Schema.Assignment.Fields.SegmentGUID, True), (New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.GUID, True)},
+                               New String() {(New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.CircuitGUID, True), (New Circuit).Fn(Schema.Circuit.Fields.GUID, True)}
+                           }, New String() {Schema.Circuit.Fields.CircuitNumber.ToString, Common.Schema.Segment.Fields.SegmentNumber.ToString}, dataValueCaption:="Segment Number")
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case View.ConnectivityTerminalList.TblName & "." & View.ConnectivityTerminalList.Fields.TermBUI.ToString
+                   Case View.ConnectivityTerminalList.ViewNameShared & "." & View.ConnectivityTerminalList.Fields.TermBUI.ToString
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
-                           BuildDbDropDown(dCol.ColumnName, Terminal.TblName, Terminal.Fields.TerminalGUID.ToString, Terminal.Fields.BUI.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.Terminal.TblName, Schema.Terminal.Fields.TerminalGUID.ToString, Schema.Terminal.Fields.BUI.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case (New EquipmentServiceItem).Fn(EquipmentServiceItem.Fields.ParentGUID, True)
+                   Case (New EquipmentServiceItem).Fn(Schema.EquipmentServiceItem.Fields.ParentGUID, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildDbDropDown(dCol.ColumnName, EquipmentServiceMain.TblName, EquipmentServiceMain.Fields.GUID.ToString, EquipmentServiceMain.Fields.Name.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceMain.TblName, Schema.EquipmentServiceMain.Fields.GUID.ToString, Schema.EquipmentServiceMain.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case View.ConnectivityPathList.TblName & "." & View.ConnectivityPathList.Fields.PathName.ToString
+                   Case View.ConnectivityPathList.ViewNameShared & "." & View.ConnectivityPathList.Fields.PathName.ToString
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
-                           BuildDbDropDown(dCol.ColumnName, ConnectionPath.TblName, ConnectionPath.Fields.ConnectionPathGUID.ToString, ConnectionPath.Fields.PathName.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.ConnectionPath.TblName, Schema.ConnectionPath.Fields.ConnectionPathGUID.ToString, Schema.ConnectionPath.Fields.PathName.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case View.EquipmentServiceItemAssignedList.TblName & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.SerialNumber.ToString
+                   Case View.EquipmentServiceItemAssignedList.ViewNameShared & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.Serial_Number.ToString
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildDbDropDown(dCol.ColumnName, EquipmentServiceMain.TblName, EquipmentServiceMain.Fields.GUID.ToString, EquipmentServiceMain.Fields.Name.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceMain.TblName, Schema.EquipmentServiceMain.Fields.GUID.ToString, Schema.EquipmentServiceMain.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                            dCol.Caption = "Equipment"
                        End If
 
 
-                   Case View.EquipmentServiceItemAssignedList.TblName & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.PartNumber.ToString
+                   Case View.EquipmentServiceItemAssignedList.ViewNameShared & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.Part_Number.ToString
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildDbDropDown(dCol.ColumnName, EquipmentServiceMain.TblName, EquipmentServiceMain.Fields.GUID.ToString, EquipmentServiceMain.Fields.Name.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceMain.TblName, Schema.EquipmentServiceMain.Fields.GUID.ToString, Schema.EquipmentServiceMain.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                            dCol.Caption = "Part Name"
@@ -345,37 +345,37 @@ Public Class DropDowns
 
                    Case (New View.EquipmentServiceItemAssignedList).Fn(EquipmentServiceAssignedItem.Fields.ItemName, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildDbDropDown(dCol.ColumnName, EquipmentServiceItem.TblName, EquipmentServiceItem.Fields.GUID.ToString, EquipmentServiceItem.Fields.Name.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceItem.TblName, Schema.EquipmentServiceItem.Fields.GUID.ToString, Schema.EquipmentServiceItem.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                            dCol.Caption = "Billable Item"
                        End If
 
-                   Case View.EquipmentServiceItemAssignedList.TblName & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.ReturnPolicy.ToString
+                   Case View.EquipmentServiceItemAssignedList.ViewNameShared & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.Return_Policy.ToString
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildEnumDropDown(dCol.ColumnName, GetType(EquipmentServiceMain.ReturnPolicy), Nothing, Nothing)
+                           BuildEnumDropDown(dCol.ColumnName, GetType(DTO.Table.EquipmentServiceMain.ReturnPolicy), Nothing, Nothing)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case View.EquipmentServiceItemAssignedList.TblName & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.InventoryPolicy.ToString
+                   Case View.EquipmentServiceItemAssignedList.ViewNameShared & "." & View.EquipmentServiceItemAssignedList.AdditionalFields.Inventory_Policy.ToString
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildEnumDropDown(dCol.ColumnName, GetType(EquipmentServiceType.InventoryPolicy), Nothing, Nothing)
+                           BuildEnumDropDown(dCol.ColumnName, GetType(DTO.Table.EquipmentServiceType.InventoryPolicy), Nothing, Nothing)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case (New BillingAccountAdjustment).Fn(BillingAccountAdjustment.Fields.BillingAccountGuid, True)
+                   Case (New BillingAccountAdjustment).Fn(Schema.BillingAccountAdjustment.Fields.BillingAccountGuid, True)
                        ' The helper checks the import-caller flag itself, so outside imports
                        ' these columns are left as they are.
                        BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
 
-                   Case (New AccountStatusManagement).Fn(AccountStatusManagement.Fields.ReasonCode, True)
+                   Case (New AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.ReasonCode, True)
                        BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
 
-                   Case (New AccountStatusManagement).Fn(AccountStatusManagement.Fields.Status, True)
+                   Case (New AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.Status, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-                           BuildEnumDropDown(dCol.ColumnName, GetType(BillingAccount.Status), Nothing, Nothing)
+                           BuildEnumDropDown(dCol.ColumnName, GetType(Schema.BillingAccount.Status), Nothing, Nothing)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
@@ -423,7 +423,7 @@ Public Class DropDowns
 
            ' After all columns, cross-connect imports also need the SetGUID list. It is added
            ' only when the data set stored in the model state lacks it.
-           If p_modelState IsNot Nothing AndAlso p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) AndAlso p_modelState.HashTable("DataSet") IsNot Nothing AndAlso Not DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Contains(Display.Properties.DropDownTableName(Assignment.Fields.SetGUID.ToString)) Then
+           If p_modelState IsNot Nothing AndAlso p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) AndAlso p_modelState.HashTable("DataSet") IsNot Nothing AndAlso Not DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Contains(Display.Properties.DropDownTableName(Schema.Assignment.Fields.SetGUID.ToString)) Then
                BuildImportCrossConnectSetGUIDDropDown()
            End If
        End Sub
@@ -439,13 +439,13 @@ Public Class DropDowns
 
            Select Case tblColname
                Case SubscriberMain.TblName & "." & SubscriberMain.Fields.StartName.ToString,
-                   View.SubscriberBillingAccountView.TblName & "." & View.SubscriberBillingAccountView.Fields.StartName.ToString,
+                   View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.StartName.ToString,
                    SubscriberMain.TblName & "." & SubscriberMain.Fields.EndName.ToString,
-                    View.SubscriberBillingAccountView.TblName & "." & View.SubscriberBillingAccountView.Fields.EndName.ToString,
+                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.EndName.ToString,
                     SubscriberMain.TblName & "." & SubscriberMain.Fields.UnitName.ToString,
-                    View.SubscriberBillingAccountView.TblName & "." & View.SubscriberBillingAccountView.Fields.UnitName.ToString,
+                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.UnitName.ToString,
                     SubscriberMain.TblName & "." & SubscriberMain.Fields.DepartmentName.ToString,
-                    View.SubscriberBillingAccountView.TblName & "." & View.SubscriberBillingAccountView.Fields.DepartmentName.ToString
+                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.DepartmentName.ToString
 
                    BuildSubSpecialDropDown(dCol.ColumnName)
                    Display.Properties.ColumnIsDropdown(dCol) = True
@@ -473,9 +473,9 @@ Public Class DropDowns
 
                dt.Columns.Add("ValueKEY", dcNumberType.DataType)
                dt.Columns.Add("DataVALUE", GetType(String))
-               dt.Rows.Add(NumberPlanListing.NumberType.Available, NumberPlanListing.NumberType.Available.ToString)
-               dt.Rows.Add(NumberPlanListing.NumberType.NonDID, "Non-DID")
-               dt.Rows.Add(NumberPlanListing.NumberType.Reserved, NumberPlanListing.NumberType.Reserved.ToString)
+               dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.Available, DTO.Table.NumberPlanListing.NumberType.Available.ToString)
+               dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.NonDID, "Non-DID")
+               dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.Reserved, DTO.Table.NumberPlanListing.NumberType.Reserved.ToString)
                dt.AcceptChanges()
                dcNumberType.Table.DataSet.Tables.Add(dt)
            End If
@@ -488,7 +488,7 @@ Public Class DropDowns
        ''' </summary>
        Private Sub BuildDropDownForBillingAccountGUID_ImportExternalData(ByRef dCol As DataColumn, p_modelState As ModelState, ByRef DefaultDropDown As Boolean)
            If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
-               BuildDbDropDown(dCol.ColumnName, BillingAccount.TblName, BillingAccount.Fields.GUID.ToString, BillingAccount.Fields.AccountNumber.ToString)
+               BuildDbDropDown(dCol.ColumnName, Schema.BillingAccount.TblName, Schema.BillingAccount.Fields.GUID.ToString, Schema.BillingAccount.Fields.Account_Number.ToString)
                dCol.Caption = "Account Number"
                Display.Properties.ColumnIsDropdown(dCol) = True
                DefaultDropDown = True
@@ -948,7 +948,7 @@ Public Class DropDowns
            ' adds nothing.
            If Not m_modelState Is Nothing Then
                Dim SiteTreeDataSet As DataSet = DirectCast(m_modelState.HashTable("SiteTree_Dataset"), DataSet)
-               If IsDatasetWithRows(SiteTreeDataSet) Then
+               If ADOMod.IsDatasetWithRows(SiteTreeDataSet) Then
                    Dim treeDT As DataTable = SiteTreeDataSet.Tables(0)
                    ' The tree table is copied because a DataTable can belong to only one DataSet.
                    ' The copy is renamed to the dropdown name.
@@ -989,7 +989,7 @@ Public Class DropDowns
                        sysSetting.GetValueAsBoolean("Exclude_Organization_Path_from_Organization_Name", False)
                End Using
 
-               If IsDatasetWithRows(m_DataSet) Then
+               If ADOMod.IsDatasetWithRows(m_DataSet) Then
                    Using pathloader As Organization.PathLoader = New Organization.PathLoader
                        For Each ddrow As DataRow In m_DataSet.Tables(0).Rows
                            Dim orgGuid As Guid = GuidHelper.ObjectToGuid(ddrow.Item(dcOrgGuid.ColumnName))
@@ -1360,7 +1360,7 @@ Public Class DropDowns
            ' The key comparison is built with Guid.Empty only to create the single parameter. The
            ' loop below reuses this command and overwrites Parameters(0) with each assignment
            ' GUID.
-           sqlBuilder.AddSQLExpression(assignmentSchema.Fn(Assignment.Fields.GUID), "=", Guid.Empty, DbType.Guid)
+           sqlBuilder.AddSQLExpression(assignmentSchema.Fn(Schema.Assignment.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
            Dim dbConnection As System.Data.Common.DbConnection = m_daoHelper.DB.CreateConnection()
            Dim dbCommand As System.Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
@@ -1371,7 +1371,7 @@ Public Class DropDowns
            dtLookup.Columns.Add(New DataColumn("ValueKEY", GetType(Guid)))
            dtLookup.Columns.Add(New DataColumn("DataVALUE", GetType(String)))
 
-           Dim keyColumnName As String = assignmentSchema.Fn(Assignment.Fields.GUID, False)
+           Dim keyColumnName As String = assignmentSchema.Fn(Schema.Assignment.Fields.GUID, False)
            Dim dr As System.Data.Common.DbDataReader
            Dim columnOrdinal As Integer
 
@@ -1434,7 +1434,7 @@ Public Class DropDowns
            'first load the data row to be added to the dropdown table
            drDropDown.Item("ValueKEY") = assignmentGuid
            Select Case assnType
-               Case Assignment.Fields.SetGUID.ToString()
+               Case Schema.Assignment.Fields.SetGUID.ToString()
                    Dim baseDao As DAOBase = New DAOBase(Nothing)
                    ' Any failure in the two lookups, for example no association row for this set,
                    ' falls back to the "(Set Device)" caption.
@@ -1445,16 +1445,16 @@ Public Class DropDowns
                        Dim prikey As Object = baseDao.ExecuteScalarByRecord(m_daoHelper, BilledAssignmentSetMainAssoc.TblName,
                                                                             BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID.ToString, relatedGuid, BilledAssignmentSetMainAssoc.Fields.SetGUID.ToString)
                        drDropDown.Item("DataVALUE") = CStr(baseDao.ExecuteScalarByRecord(m_daoHelper,
-                                                      BilledAssignment.TblName,
-                                                      BilledAssignment.Fields.UniqueID.ToString,
+                                                      Schema.BilledAssignment.TblName,
+                                                      Schema.BilledAssignment.Fields.UniqueID.ToString,
                                                       CType(prikey, Guid),
-                                                      BilledAssignment.Fields.BilledAssignmentGUID.ToString))
+                                                      Schema.BilledAssignment.Fields.BilledAssignmentGUID.ToString))
                    Catch ex As Exception
                        'code to ride if the assignment is not billed
                        drDropDown.Item("DataVALUE") = "(Set Device)"
                    End Try
 
-               Case Assignment.Fields.SegmentGUID.ToString()
+               Case Schema.Assignment.Fields.SegmentGUID.ToString()
                    Dim segmentDao As New Segment
                    drDropDown.Item("DataVALUE") = segmentDao.GetSegmentAssignmentName(relatedGuid, m_daoHelper)
                Case Else
@@ -1772,8 +1772,8 @@ Public Class DropDowns
            Dim addedValues As Boolean = False
            'addedvalues will be true if there is an option to select from
 
-           sqlBuilder.AddRawSQLText("SELECT DISTINCT " & wfcf.Fn(WorkFlowCustomField.Fields.CustomFieldValue) & " as ValueKEY, ")
-           sqlBuilder.AddRawSQLText(wfcf.Fn(WorkFlowCustomField.Fields.CustomFieldValue) & " as DataVALUE ")
+           sqlBuilder.AddRawSQLText("SELECT DISTINCT " & wfcf.Fn(Schema.WorkFlowCustomField.Fields.CustomFieldValue) & " as ValueKEY, ")
+           sqlBuilder.AddRawSQLText(wfcf.Fn(Schema.WorkFlowCustomField.Fields.CustomFieldValue) & " as DataVALUE ")
            sqlBuilder.AddRawSQLText("From " & wfcf.TableName)
 
            ddName = "DropDown_" & p_colname
@@ -1812,7 +1812,7 @@ Public Class DropDowns
            Dim ddName As String
 
            sqlBuilder.AddRawSQLText("Select " & unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.GUID) & " as ValueKEY, ")
-           sqlBuilder.AddRawSQLText(unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.AccountNumber) & " as DataVALUE ")
+           sqlBuilder.AddRawSQLText(unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.Account_Number) & " as DataVALUE ")
            sqlBuilder.AddRawSQLText(" FROM " & unassignedBillingAccounts.ViewName)
            ' Lists the subscriber's own accounts plus the accounts with no subscriber.
            sqlBuilder.AddRawSQLText(" WHERE (" & unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.SubGUID) & " = '" & subGUID.ToString & "' OR ")
@@ -1831,12 +1831,12 @@ Public Class DropDowns
            Dim wf As New Unique.CAIRS.Common.Schema.WorkFlowMain
            Dim dataAdapter As System.Data.Common.DbDataAdapter = m_daoHelper.DB.GetDataAdapter()
            Dim ddName As String
-           sqlBuilder.AddRawSQLText("SELECT " & wf.Fn(WorkFlowMain.Fields.GUID) & " as ValueKEY, ")
-           sqlBuilder.AddRawSQLText(wf.Fn(WorkFlowMain.Fields.WorkFlowName) & " as DataVALUE")
+           sqlBuilder.AddRawSQLText("SELECT " & wf.Fn(Schema.WorkFlowMain.Fields.GUID) & " as ValueKEY, ")
+           sqlBuilder.AddRawSQLText(wf.Fn(Schema.WorkFlowMain.Fields.WorkFlowName) & " as DataVALUE")
            sqlBuilder.AddRawSQLText(" FROM " & wf.TableName)
            sqlBuilder.AddRawSQLText(" WHERE ")
            ' Only non-custom workflows are offered.
-           sqlBuilder.AddSQLExpression(wf.Fn(WorkFlowMain.Fields.IsCustomWorkflow), "=", False, DbType.Boolean)
+           sqlBuilder.AddSQLExpression(wf.Fn(Schema.WorkFlowMain.Fields.IsCustomWorkflow), "=", False, DbType.Boolean)
            ddName = "DropDown_" & p_colname
 
            dataAdapter.SelectCommand = sqlBuilder.BuildDbCommand(True)
@@ -1851,8 +1851,8 @@ Public Class DropDowns
            Dim dbConnection As System.Data.Common.DbConnection = m_daoHelper.DB.CreateConnection
            Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
            Dim ba As New Unique.CAIRS.Common.Schema.Address
-           Dim addressID As String = ba.Fn(Address.Fields.GUID)
-           Dim ln1 As String = ba.Fn(Address.Fields.Line1)
+           Dim addressID As String = ba.Fn(Schema.Address.Fields.GUID)
+           Dim ln1 As String = ba.Fn(Schema.Address.Fields.Line1)
            Dim ln2 As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Line2)
            Dim city As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.City)
            Dim state As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.State)
@@ -1948,10 +1948,10 @@ Public Class DropDowns
                Throw New UniqueException("SwitchFeature dropdown list must be filtered by SwitchType and Category.  Be sure to pass in the SwitchType and Category on the InsertBegin action.")
            End If
 
-           sqlBuilder.AddRawSQLText("SELECT " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.FeatureGUID) & " AS ValueKEY," & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.FeatureName) & " AS DataVALUE")
+           sqlBuilder.AddRawSQLText("SELECT " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.Feature_GUID) & " AS ValueKEY," & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.Feature_Name) & " AS DataVALUE")
            sqlBuilder.AddRawSQLText(" FROM " & featureMfg.ViewName & " ")
            sqlBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
-           sqlBuilder.AddRawSQLText(" ORDER BY " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.FeatureName) + " ")
+           sqlBuilder.AddRawSQLText(" ORDER BY " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.Feature_Name) + " ")
 
            ddName = "DropDown_" & p_colName
            dataAdapter.SelectCommand = sqlBuilder.BuildDbCommand(True)
@@ -1973,10 +1973,10 @@ Public Class DropDowns
 
            ' The code list is keyed by the view's own GUID, while the feature-name list uses
            ' FeatureGUID.
-           sqlBuilder.AddRawSQLText("SELECT " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.GUID) & " AS ValueKEY," & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.FeatureCode) & " AS DataVALUE")
+           sqlBuilder.AddRawSQLText("SELECT " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.GUID) & " AS ValueKEY," & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.Feature_GUID) & " AS DataVALUE")
            sqlBuilder.AddRawSQLText(" FROM " & featureMfg.ViewName & " ")
            sqlBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
-           sqlBuilder.AddRawSQLText(" ORDER BY " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.FeatureCode) + " ")
+           sqlBuilder.AddRawSQLText(" ORDER BY " & featureMfg.Fn(View.FkmFeatureManufacturer.Fields.Feature_GUID) + " ")
 
            ddName = "DropDown_" & p_colName
            dataAdapter.SelectCommand = sqlBuilder.BuildDbCommand(True)
@@ -1986,7 +1986,7 @@ Public Class DropDowns
        End Sub
 
        Private Sub BuildImportCrossConnectSetGUIDDropDown()
-           Dim ddName As String = Display.Properties.DropDownTableName(Assignment.Fields.SetGUID.ToString)
+           Dim ddName As String = Display.Properties.DropDownTableName(Schema.Assignment.Fields.SetGUID.ToString)
            If m_DataSet Is Nothing OrElse m_DataSet.Tables.Contains(ddName) Then Exit Sub
 
            Dim dbConnection As System.Data.Common.DbConnection
@@ -1994,7 +1994,7 @@ Public Class DropDowns
            Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
            Dim dataAdapter As System.Data.Common.DbDataAdapter = m_daoHelper.DB.GetDataAdapter()
            sqlBuilder.AddRawSQLText("SELECT ")
-           sqlBuilder.AddRawSQLText((New Assignment).Fn(Assignment.Fields.GUID, True))
+           sqlBuilder.AddRawSQLText((New Assignment).Fn(Schema.Assignment.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" AS ValueKEY")
            sqlBuilder.AddRawSQLText(",")
            sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.Joined911Number.ToString)
@@ -2006,15 +2006,15 @@ Public Class DropDowns
            ' Inner joins keep only assignments whose set has a primary number and a SetMain row.
            ' The port detail value is optional through the LEFT JOIN.
            sqlBuilder.AddRawSQLText(" INNER JOIN ")
-           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.TblName)
+           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.ViewNameShared)
            sqlBuilder.AddRawSQLText(" ON ")
-           sqlBuilder.AddRawSQLText((New Assignment).Fn(Assignment.Fields.SetGUID, True))
+           sqlBuilder.AddRawSQLText((New Assignment).Fn(Schema.Assignment.Fields.SetGUID, True))
            sqlBuilder.AddRawSQLText("=")
            sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet).Fn(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.SetGUID, True))
            sqlBuilder.AddRawSQLText(" INNER JOIN ")
            sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.SetMain.TblName)
            sqlBuilder.AddRawSQLText(" ON ")
-           sqlBuilder.AddRawSQLText((New Assignment).Fn(Assignment.Fields.SetGUID, True))
+           sqlBuilder.AddRawSQLText((New Assignment).Fn(Schema.Assignment.Fields.SetGUID, True))
            sqlBuilder.AddRawSQLText("=")
            sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.SetMain).Fn(Unique.CAIRS.Common.Schema.SetMain.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" LEFT JOIN ")

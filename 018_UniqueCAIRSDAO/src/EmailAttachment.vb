@@ -15,11 +15,11 @@ Public Class EmailAttachment
             New CAIRS.Common.Actions.EmailAttachment
 
         Dim so As DAOBaseHelper = New DAOBaseHelper(actionClass, "EmailAttachment")
-        so.PrimarySortField = CAIRS.Common.Schema.EmailAttachment.Fields.EmailAttachmentGUID.ToString
+        so.PrimarySortField = CAIRS.Common.Schema.EmailAttachment.Fields.GUID.ToString
         so.SourceSchema = New CAIRS.Common.Schema.EmailAttachment
         so.Displays.List = "EmailAttachment.List"
         ' LogGUID links each attachment to its parent e-mail log row.
-        so.ParentGuidFieldName = CAIRS.Common.Schema.EmailAttachment.Fields.LogGUID.ToString
+        so.ParentGuidFieldName = CAIRS.Common.Schema.EmailAttachment.Fields.EmailLogGuid.ToString
 
         Settings = so
     End Function

@@ -58,7 +58,7 @@ Public Class EmailLogging
             Dim Cmd As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(DOH)
 
             Cmd.AddRawSQLText("DELETE FROM " & EmailAttachment.TableName)
-            Cmd.AddRawSQLText(" WHERE " & EmailAttachment.Fn(CAIRS.Common.Schema.EmailAttachment.Fields.LogGUID) & "='" & rowGUID.ToString & "'")
+            Cmd.AddRawSQLText(" WHERE " & EmailAttachment.Fn(CAIRS.Common.Schema.EmailAttachment.Fields.EmailLogGuid) & "='" & rowGUID.ToString & "'")
 
             ' Errors from either delete are caught and not rethrown. A failure here does not stop
             ' the log-row delete below.
@@ -72,9 +72,9 @@ Public Class EmailLogging
             ' SQL is added.
             Cmd.Reset()
 
-            Cmd.AddRawSQLText("DELETE FROM " & EmailLogging.TableName)
+            Cmd.AddRawSQLText("DELETE FROM " & Common.Schema.EmailLogging.TableName)
             Cmd.AddRawSQLText(" WHERE ")
-            Cmd.AddSQLExpression(EmailLogging.Fn(CAIRS.Common.Schema.EmailLogging.Fields.LogGUID), "=", rowGUID, DbType.Guid)
+            Cmd.AddSQLExpression(Common.Schema.EmailLogging.Fn(CAIRS.Common.Schema.EmailLogging.Fields.GUID), "=", rowGUID, DbType.Guid)
 
             Try
                 DOH.DB.ExecuteNonQuery(Cmd.BuildDbCommand(True))
@@ -125,7 +125,7 @@ Public Class EmailLogging
             Cmd.AddRawSQLText(DAOHelper.SelectStar(EA.DBFields))
             Cmd.AddRawSQLText(" FROM " & EA.TableName)
             Cmd.AddRawSQLText(" WHERE ")
-            Cmd.AddSQLExpression(CAIRS.Common.Schema.EmailAttachment.Fields.LogGUID.ToString, "=", attachmentGUID, DbType.Guid)
+            Cmd.AddSQLExpression(CAIRS.Common.Schema.EmailAttachment.Fields.EmailLogGuid.ToString, "=", attachmentGUID, DbType.Guid)
             ' If the attachment query fails, the error is caught and the e-mail is still sent,
             ' without attachments.
             Try
@@ -140,7 +140,7 @@ Public Class EmailLogging
                     ' Attachment rows with no data are skipped rather than sent as empty files.
                     If attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentData.ToString) Is DBNull.Value = False Then
                         Dim attachmentData As Byte() = CType(attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentData.ToString), Byte())
-                        Dim attachmentName As String = Utilities.StringManip.ObjectToString(attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentFileName.ToString))
+                        Dim attachmentName As String = Utilities.StringManip.ObjectToString(attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.File_Name.ToString))
                         newEmail.AddAttachment(New EmailSend.EmailAttachmentHelper(attachmentData, attachmentName))
                     End If
                 Next

@@ -513,7 +513,7 @@ Public Class EquipmentServiceAssignedItem
         currentItemGuid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(View.EquipmentServiceItemAssignedList.AdditionalFields.BILLABLE_ITEM_GUID.ToString()))
 
         'Add in the search criteria based on the policy.
-        Dim gNewSearch = New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim gNewSearch = New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         gNewSearch.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID), "=", equipGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
         ' Under TotalAvailable, only items with stock left are offered.
@@ -523,7 +523,7 @@ Public Class EquipmentServiceAssignedItem
 
         'Add the current item, if it has a value, and tie the two search groups together as an OR. 
         If currentItemGuid <> Guid.Empty Then
-            Dim gOREQId = New Utilities.Search.Group(Utilities.Search.SearchOperator.OR_)
+            Dim gOREQId = New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
 
             gOREQId.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceAssignedItemGUID), "=", currentItemGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             gOREQId.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceAssignedItemGUID), " IS ", DBNull.Value, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
@@ -677,7 +677,7 @@ Public Class EquipmentServiceAssignedItem
         qrySum.AddRawSQLText(viewName)
 
         'Where 
-        Dim myWhereGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim myWhereGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         myWhereGroup.AddItemToSearch(New Utilities.Search.Item(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.BilledAssignmentGUID), "=", billedAssnGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         qrySum.AddWhereClauseFromSearchGroup(myWhereGroup, True)
 
@@ -748,7 +748,7 @@ Public Class EquipmentServiceAssignedItem
         command.AddRawSQLText(" FROM ")
         command.AddRawSQLText(schDropItem.ViewName)
 
-        Dim myWhereClause = New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim myWhereClause = New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         myWhereClause.AddItemToSearch(New Utilities.Search.Item(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.BilledAssignmentGUID), "=", billedAssnGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         command.AddWhereClauseFromSearchGroup(myWhereClause, True)
 
@@ -982,14 +982,14 @@ Public Class EquipmentServiceAssignedItem
                 ' The two policy columns must be present and numeric in each row, because CByte
                 ' converts them directly.
                 Dim policy As Schema.EquipmentServiceType.InventoryPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BILLABLE_COST_TYPE_INVENTORY_POLICY))), Schema.EquipmentServiceType.InventoryPolicy)
-                Dim returnPolicy As Schema.EquipmentServiceMain.ReturnPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.RETURN_POLICY))), Schema.EquipmentServiceMain.ReturnPolicy)
+                Dim returnPolicy As DTO.Table.EquipmentServiceMain.ReturnPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.RETURN_POLICY))), DTO.Table.EquipmentServiceMain.ReturnPolicy)
                 Dim installDate As Object = dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.INSTALL_DATE))
 
                 Dim itemGuid As Guid = CType(dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.BILLABLE_ITEM_RECORD_GUID)), Guid)
                 ' The original quantity is used, and it falls back to 1 when it cannot be read.
                 Dim quantityAssigned As Decimal = Utilities.ConvHelper.TryDecimal(dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.QTY_ASSIGNED), DataRowVersion.Original), 1)
                 'Credit back to the inventory only when the return policy is "RETURN".
-                If returnPolicy = Schema.EquipmentServiceMain.ReturnPolicy.Return_ Then
+                If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Return_ Then
                     Using cnx = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralConnectionManager(CoreBase.Root.DAOCore.ConnectionInitializationBehavior.BeginTransaction, Nothing)
                         ' Stock is credited only when the install date is missing or is not yet in
                         ' the past. Example: an item installed tomorrow goes back to stock, and an
@@ -1085,11 +1085,11 @@ Public Class EquipmentServiceAssignedItem
             'When the item has already been placed in inventory then we will check to see if the
             '  deletion occured within this control or outside of it.
             If IsNothing(originalDeleteDate) Then
-                Dim returnPolicy As Schema.EquipmentServiceMain.ReturnPolicy = GetReturnPolicy(itemEquipServ.EquipmentServiceTypeGUID)
+                Dim returnPolicy As DTO.Table.EquipmentServiceMain.ReturnPolicy = GetReturnPolicy(itemEquipServ.EquipmentServiceTypeGUID)
 
                 'When the policy is "NOT RETURN" then we can ignore an item in the
                 '  billed assignment because it is currently gone.
-                If returnPolicy = Schema.EquipmentServiceMain.ReturnPolicy.Return_ AndAlso itemEquipServ.DeleteDate.HasValue AndAlso itemEquipServ.DeleteDate < Now Then
+                If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Return_ AndAlso itemEquipServ.DeleteDate.HasValue AndAlso itemEquipServ.DeleteDate < Now Then
                     ManageInventoryQuantity_DeductFromInventory_UseDTO(billableItemGuid, policy, -originalQty, p_modelState, existingCnx)
                 Else
                     ' An increase is always deducted, whatever the return policy. Example: 2
@@ -1105,7 +1105,7 @@ Public Class EquipmentServiceAssignedItem
                         'It is also possible if the newQty = oldQty then 
                         '  the same item would have been selected so the
                         '  changed value = 0 so no changes are needed.
-                        If returnPolicy = Schema.EquipmentServiceMain.ReturnPolicy.Return_ Then
+                        If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Return_ Then
                             ManageInventoryQuantity_DeductFromInventory_UseDTO(billableItemGuid, policy, newQty - originalQty, p_modelState, existingCnx)
                         End If
                     End If
@@ -1159,9 +1159,9 @@ Public Class EquipmentServiceAssignedItem
 
     ''' <summary>
     ''' The value is read from the EquipmentServiceType table and cast to
-    ''' EquipmentServiceMain.ReturnPolicy. A missing type row gives the value 0.
+    ''' DTO.Table.EquipmentServiceMain.ReturnPolicy. A missing type row gives the value 0.
     ''' </summary>
-    Private Function GetReturnPolicy(costTypeGuid As Guid) As Schema.EquipmentServiceMain.ReturnPolicy
+    Private Function GetReturnPolicy(costTypeGuid As Guid) As DTO.Table.EquipmentServiceMain.ReturnPolicy
         Dim schBilledItems = New Schema.EquipmentServiceType
         Dim daoManager As CoreBase.Root.DAOCore.IDAOManager
         Dim builder As CoreBase.Root.DAOCore.ICommandBuilder
@@ -1181,7 +1181,7 @@ Public Class EquipmentServiceAssignedItem
         command = builder.BuildDbCommand(True)
         Using command
             intPolicy = Utilities.ConvHelper.TryByte(daoManager.ExecutionManager.ExecuteScalar(command), 0)
-            Return CType(intPolicy, Schema.EquipmentServiceMain.ReturnPolicy)
+            Return CType(intPolicy, DTO.Table.EquipmentServiceMain.ReturnPolicy)
         End Using
     End Function
 
@@ -1515,7 +1515,7 @@ Public Class EquipmentServiceAssignedItem
         updateTable.TableName = schBAS.TableName
 
         Using helService As New Helpers.DAOCore.Log.ServiceLogHelper(p_modelState, totalChildEqp, True)
-            helService.UpdateMessage("Processing BilledAssignment.", DTO.Table.ServiceManagerLogging.NotificationLevel.Info)
+            helService.UpdateMessage("Processing BilledAssignment.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
             While rdr.Read()
                 'Check for a pause or a shutdown command from the user.

@@ -24,7 +24,7 @@ Public Class EquipmentServiceFlatList
             helper.Displays.List = "EquipmentServiceFlatList.List"
         End If
         Dim fldSchema As New Schema.View.EquipmentServiceFlatList
-        helper.PrimarySortField = fldSchema.Fn(Schema.View.EquipmentServiceFlatList.Fields.TypeNumber)
+        helper.PrimarySortField = fldSchema.Fn(Schema.View.EquipmentServiceFlatList.Fields.Billable_Cost_Type_Name)
 
         helper.SourceSchema = fldSchema
 
@@ -38,12 +38,12 @@ Public Class EquipmentServiceFlatList
     ''' </summary>
     Protected Overrides Sub DoList(ByVal p_modelState As Utilities.ModelState)
 
-        Dim isServiceTypeKey As String = Schema.EquipmentServiceType.Fields.IsServiceType.ToString
+        Dim isServiceTypeKey As String = Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString
         If p_modelState.HashTable.Contains(isServiceTypeKey) = False Then
             MyBase.DoList(p_modelState)
         Else
             Dim isServiceType As Boolean = CBool(p_modelState.HashTable(isServiceTypeKey))
-            Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.LiteralAND)
+            Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
             grp.AddItemToSearch(New Utilities.Search.Item(isServiceTypeKey, "=", isServiceType, DbType.Boolean))
             MyBase.DoList(p_modelState, grp, Nothing)
             ' Must run after the base list call, because it reads the loaded table from
@@ -54,7 +54,7 @@ Public Class EquipmentServiceFlatList
     End Sub
 
     Private Sub SetBillableCostTypeNameCaption(ByVal p_modelState As Utilities.ModelState)
-        Dim isServiceTypeKey As String = Schema.EquipmentServiceType.Fields.IsServiceType.ToString
+        Dim isServiceTypeKey As String = Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString
         If p_modelState.HashTable.Contains(isServiceTypeKey) Then
             Dim isServiceType As Boolean = CBool(p_modelState.HashTable(isServiceTypeKey))
             SetBillableCostTypeNameCaption(p_modelState, isServiceType)
@@ -74,8 +74,8 @@ Public Class EquipmentServiceFlatList
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
         Dim dt As DataTable = ds.Tables(0)
         Dim summarySchema As New Schema.View.EquipmentServiceSummaryList
-        SetColumnCaptionIfColumnExists(dt, summarySchema.Fn(Schema.View.EquipmentServiceSummaryList.Fields.TypeNumber), billableCostTypeName + " Type")
-        SetColumnCaptionIfColumnExists(dt, summarySchema.Fn(Schema.View.EquipmentServiceSummaryList.Fields.NameString), billableCostTypeName + " Name")
+        SetColumnCaptionIfColumnExists(dt, summarySchema.Fn(Schema.View.EquipmentServiceSummaryList.Fields.Is_Service_Type), billableCostTypeName + " Type")
+        SetColumnCaptionIfColumnExists(dt, summarySchema.Fn(Schema.View.EquipmentServiceSummaryList.Fields.Equipment_Name), billableCostTypeName + " Name")
     End Sub
 
 #End Region

@@ -103,7 +103,7 @@ Public Class EquipmentServiceItem
 
             Dim row As DataRow = DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)
             Dim BillCostTypeGUID As Guid = row(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString)
-            Dim BillingCost As Common.Schema.EquipmentServiceType.InventoryPolicy = ExecuteScalarByRecord(daoHelp, "EquipmentServiceType", Common.Schema.EquipmentServiceType.Fields.InventoryPolicy.ToString, BillCostTypeGUID, "GUID", False)
+            Dim BillingCost As Common.Schema.EquipmentServiceType.InventoryPolicy = ExecuteScalarByRecord(daoHelp, "EquipmentServiceType", Common.Schema.EquipmentServiceType.Fields.Inventory_Policy.ToString, BillCostTypeGUID, "GUID", False)
 
             If BillingCost <> Common.Schema.EquipmentServiceType.InventoryPolicy.None Then Return
             Dim billingCostMainGUID As Guid = row.Item("GUID")
@@ -120,7 +120,7 @@ Public Class EquipmentServiceItem
             Dim newRow As DataRow = dt.NewRow
             newRow.Item("GUID") = Guid.NewGuid
             newRow.Item(Common.Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString) = billingCostMainGUID
-            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Status.ToString) = Common.Schema.EquipmentServiceItem.ItemStatus.Active
+            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Status.ToString) = DTO.Table.EquipmentServiceItem.ItemStatus.Active
             newRow.Item(Common.Schema.EquipmentServiceItem.Fields.ItemID.ToString) = itemID
             dt.Rows.Add(newRow)
             ' The insert goes through this class's DoInsert, so the automatic-number rule is

@@ -88,7 +88,7 @@ Public Class EquipmentServiceMain
 
         ' If this yields Nothing, no IsServiceType filter is applied and both equipment and
         ' service types are loaded.
-        Dim isServiceType As Nullable(Of Boolean) = TryBoolean(p_modelState.HashTable(Common.Schema.EquipmentServiceType.Fields.IsServiceType.ToString()))
+        Dim isServiceType As Nullable(Of Boolean) = TryBoolean(p_modelState.HashTable(Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString()))
         Dim dt As DataTable = LoadBillableCostTypeTable(Guid.Empty, isServiceType, orderByClause)
         ds.Tables.Add(dt)
 
@@ -108,7 +108,7 @@ Public Class EquipmentServiceMain
                 col.ColumnName = "ValueKEY"
             ElseIf colName = Common.Schema.EquipmentServiceType.Fields.Value2.ToString Then
                 col.ColumnName = "DataVALUE"
-            ElseIf colName = Common.Schema.EquipmentServiceType.Fields.IsServiceType.ToString Then
+            ElseIf colName = Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString Then
                 If isServiceType IsNot Nothing Then columnsToRemove.Add(col)
             ElseIf colName = Common.Schema.EquipmentServiceType.Fields.ReportingUCMName.ToString Then
                 Continue For
@@ -144,7 +144,7 @@ Public Class EquipmentServiceMain
         cb.AddRawSQLText("SELECT * FROM ")
         cb.AddRawSQLText("EquipmentServiceType")
 
-        Dim grp As New Search.Group(Search.SearchOperator.And_)
+        Dim grp As New Search.Group(Search.SearchOperator.[AND])
         Dim billingTypeSearch As Search.Item
         If searchCostTypeGUID <> Guid.Empty Then
             billingTypeSearch = New Search.Item(
@@ -159,7 +159,7 @@ Public Class EquipmentServiceMain
         Dim isServiceTypeSearch As Search.Item
         If Not isServiceType Is Nothing Then
             isServiceTypeSearch = New Search.Item(
-                Common.Schema.EquipmentServiceType.Fields.IsServiceType.ToString,
+                Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString,
                  "=",
                  isServiceType,
                  DbType.Boolean,
@@ -196,7 +196,7 @@ Public Class EquipmentServiceMain
     ''' stored value cannot convert.
     ''' </summary>
     Private Sub SetBillableCostTypeNameCaption(ByVal p_modelState As Utilities.ModelState)
-        Dim isServiceTypeFieldName As String = Common.Schema.EquipmentServiceType.Fields.IsServiceType.ToString
+        Dim isServiceTypeFieldName As String = Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString
         If p_modelState.HashTable.Contains(isServiceTypeFieldName) Then
             Dim isServiceTypeValue As Boolean = CBool(p_modelState.HashTable(isServiceTypeFieldName))
             SetBillableCostTypeNameCaption(p_modelState, isServiceTypeValue)
@@ -223,7 +223,7 @@ Public Class EquipmentServiceMain
 
         ' Uses a separate model state so this list does not overwrite the caller's "DataSet".
         Dim m As New ModelState("EquipmentServiceMain.SELECT")
-        Dim billcostGroup As New Group(SearchOperator.And_)
+        Dim billcostGroup As New Group(SearchOperator.[AND])
         billcostGroup.AddItemToSearch(New Item(fnBillCostGuid, "=", billCostGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
         DoList(m, billcostGroup, displayKey, String.Empty, Nothing)
         Dim assocDs = DirectCast(m.HashTable("DataSet"), DataSet)
@@ -252,7 +252,7 @@ Public Class EquipmentServiceMain
         Dim equipServiceGUID As Guid = CType(dataSet.Tables(0).Rows(0).Item(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString()), Guid)
         Dim dt As DataTable = LoadBillableCostTypeTable(equipServiceGUID, Nothing, "")
         Dim dr As DataRow = dt.Rows(0)
-        Dim isServiceType As Object = dr.Item(Common.Schema.EquipmentServiceType.Fields.IsServiceType.ToString)
+        Dim isServiceType As Object = dr.Item(Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString)
         If CByte(isServiceType) = 1 Then 'We have a service
             Dim dbd As New DisplayBuilderHelper(p_modelState, Me.Transaction, Me.Connection, Nothing)
             Dim d As DataSet = DirectCast(p_modelState.HashTable("EquipmentServiceSetTypeAssoc"), DataSet)

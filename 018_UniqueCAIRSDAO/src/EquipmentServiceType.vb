@@ -57,7 +57,7 @@ Public Class EquipmentServiceType
         ' CBool must be able to convert the entry, for example True, "False" or 1. Otherwise
         ' the list fails here.
         Dim billableValue As Boolean = CBool(p_modelState.HashTable(keyBillabele))
-        Dim search As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND_)
+        Dim search As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         search.AddItemToSearch(New Utilities.Search.Item(keyBillabele, "=", billableValue, DbType.Boolean))
 
         MyBase.DoList(p_modelState, search, Nothing)

@@ -44,7 +44,7 @@ Public Class ExpansionModule
 
 		Dim newGrp As New Unique.Utilities.Search.Group(SearchOperator.AND)
 
-		newGrp.AddItemToSearch(New Item(CType(Common.Schema.ExpansionModule.Fields.SwitchType, Common.Schema.ExpansionModule.Fields).ToString, "=", switchType, Data.DbType.Int32, "", SimpleSqlFunctionType.None))
+		newGrp.AddItemToSearch(New Item(CType(Common.Schema.ExpansionModule.Fields.Switch_Type, Common.Schema.ExpansionModule.Fields).ToString, "=", switchType, Data.DbType.Int32, "", SimpleSqlFunctionType.None))
 
 		Dim ds As DataSet = MyBase.DoList_WithSearch(p_modelState, newGrp, Nothing)
 

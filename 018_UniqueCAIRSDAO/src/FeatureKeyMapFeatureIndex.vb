@@ -20,8 +20,8 @@ Public Class FeatureKeyMapFeatureIndex
         Dim retval As New DAOBaseHelper(
             New CAIRS.Common.Actions.FeatureKeyMapFeatureIndex,
             "Feature Key Map Features")
-        retval.PrimarySortField = CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID_FK.ToString
-        retval.ParentGuidFieldName = CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID_FK.ToString
+        retval.PrimarySortField = CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID.ToString
+        retval.ParentGuidFieldName = CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID.ToString
         retval.SourceSchema = New CAIRS.Common.Schema.FeatureKeyMapFeatIndex
         retval.Displays.InsertUpdate = "FeatureKeyMapFeatureIndex.InsertUpdate"
         retval.Displays.List = "FeatureKeyMapFeatureIndex.List"
@@ -64,9 +64,9 @@ Public Class FeatureKeyMapFeatureIndex
             End If
 
             'Mark the search group as AND since we are dealing with complex queries that can be combined
-            Dim searchGroup As New u.Search.Group(SearchOperator.AND_)
+            Dim searchGroup As New u.Search.Group(SearchOperator.[AND])
             'Generate Feature Key Map Features for the appropriate switch type
-            searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.SwitchType.ToString, "=", swType, DbType.Int16))
+            searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Switch_Type.ToString, "=", swType, DbType.Int16))
             searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Category.ToString, "=", DTO.Table.SwitchFeatureCode.FeatureCategory.FKM_FEATURE, DbType.Byte))
 
             'By default sort our features by Feature code unless we have an override with field defined in the query string
@@ -77,7 +77,7 @@ Public Class FeatureKeyMapFeatureIndex
             If hostGuid = Guid.Empty Then
                 Dim searchGroup1 As New u.Search.Group
                 'In a sub list we need to manage the parent information first off
-                searchGroup1.AddItemToSearch(New u.Search.Item(fkmFeatIndex.Fn(CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID_FK), "=", hostGuid, DbType.Guid))
+                searchGroup1.AddItemToSearch(New u.Search.Item(fkmFeatIndex.Fn(CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID), "=", hostGuid, DbType.Guid))
                 'This is a specifically to handle the Handle a button action filtering of the child search from its possible to lists
                 'On the Sub (Child) list if search is clicked by default the search re-isues the list query
                 'because the parent guid get removed from the search
@@ -85,7 +85,7 @@ Public Class FeatureKeyMapFeatureIndex
                 retDS = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", m_UserPrivs, searchGroup1, orderClause, searchGroup, Nothing, modState)
 
             Else
-                retDS = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", m_UserPrivs, hostGuid, fkmFeatIndex.Fn(CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID_FK), searchGroup, modState, orderClause)
+                retDS = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", m_UserPrivs, hostGuid, fkmFeatIndex.Fn(CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID), searchGroup, modState, orderClause)
             End If
 
             'Strip out Faulty column on all switch types except S/DMS and IPSAX
@@ -162,7 +162,7 @@ Public Class FeatureKeyMapFeatureIndex
             "FeatureKeyMapFeatureIndex.List",
             m_UserPrivs,
             fkmGuid,
-            CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID_FK.ToString)
+            CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID.ToString)
 
         retTables = dsFkmFeatIndex.Tables
 
@@ -233,8 +233,8 @@ Public Class FeatureKeyMapFeatureIndex
                 ' Rows(0) throws when no view row matches; the Catch hands that to the caller
                 ' through modelState.Exception.
                 dr = dt.Rows(0)
-                featureGUID = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.FeatureCodeGUID)), Guid)
-                featureName = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.FeatureName)), String)
+                featureGUID = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.Feature_GUID)), Guid)
+                featureName = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.Feature_Name)), String)
 
                 modelState.HashTable("featureGUID") = featureGUID
                 modelState.HashTable("featureName") = featureName
@@ -246,7 +246,7 @@ Public Class FeatureKeyMapFeatureIndex
                 'get the record
                 dt = GetSwitchFeatureCode_FeatureGUID_SwitchType_Category(featureGUID, swType, _Category)
                 dr = dt.Rows(0)
-                featureName = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.FeatureName)), String)
+                featureName = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.Feature_Name)), String)
                 manufacturerFeatureGUID = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.ManufacturerFeatureGuid)), Guid)
 
                 modelState.HashTable("featureName") = featureName
@@ -267,7 +267,7 @@ Public Class FeatureKeyMapFeatureIndex
 
         ' Defaults to 0 when the caller gives no filter; the value is passed unchanged to
         ' GetRecordsToSync.
-        Dim _recordsToSync As CAIRS.Common.Schema.SwitchSyncProject.RecordsToSync = 0
+        Dim _recordsToSync As DTO.Table.SwitchSyncProject.RecordsToSync = 0
         If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then
             _recordsToSync = CInt(p_modelState.HashTable("SwitchDataSync.RecordsToSync"))
         End If
@@ -451,11 +451,11 @@ Public Class FeatureKeyMapFeatureIndex
         ' schema.Fn.
         commandBuilder.AddRawSQLText("SELECT * From " & schema.ViewName)
         commandBuilder.AddRawSQLText(" WHERE ")
-        commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.FeatureCodeGUID), "=", featureGUID, DbType.Guid)
+        commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Feature_GUID), "=", featureGUID, DbType.Guid)
         ' Each extra condition is wrapped in parentheses and joined with AND, so a row must
         ' match feature, switch type and category.
         commandBuilder.AddRawSQLText(" AND (")
-        commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.SwitchType), "=", switchType, DbType.Int16)
+        commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Switch_Type), "=", switchType, DbType.Int16)
         commandBuilder.AddRawSQLText(" )")
         commandBuilder.AddRawSQLText(" AND (")
         commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Category), "=", category, DbType.Byte)

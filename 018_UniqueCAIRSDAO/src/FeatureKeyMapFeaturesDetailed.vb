@@ -16,7 +16,7 @@ Public Class FeatureKeyMapFeaturesDetailed
         ret.Displays.InsertUpdate = "FeatureKeyMapFeaturesDetailed.InsertUpdate"
         ret.PrimarySortField = View.FeatureKeyMapFeaturesDetailed.Fields.PHYS_BUTTON_SORT.ToString
         ret.SecondarySortField = View.FeatureKeyMapFeaturesDetailed.Fields.CODE.ToString
-        ret.ParentGuidFieldName = View.FeatureKeyMapFeaturesDetailed.Fields.FEATURE_KEY_MAP_GUID.ToString
+        ret.ParentGuidFieldName = View.FeatureKeyMapFeaturesDetailed.Fields.FkmGUID.ToString
         Return ret
     End Function
 
@@ -47,7 +47,7 @@ Public Class FeatureKeyMapFeaturesDetailed
             ds = DirectCast(p_modelState.HashTable.Item("DataSet"), System.Data.DataSet)
         Else
             Dim s As New Group(SearchOperator.AND)
-            s.AddItemToSearch(New Item(View.FeatureKeyMapFeaturesDetailed.Fields.FEATURE_KEY_MAP_GUID.ToString, "=", fkmGUID, DbType.Guid, "FeatureKeyMapFeaturesDetailed"))
+            s.AddItemToSearch(New Item(View.FeatureKeyMapFeaturesDetailed.Fields.FkmGUID.ToString, "=", fkmGUID, DbType.Guid, "FeatureKeyMapFeaturesDetailed"))
             s.AddItemToSearch(New Item(View.FeatureKeyMapFeaturesDetailed.Fields.SWITCH_TYPE.ToString, "=", switchType, DbType.Int32, "FeatureKeyMapFeaturesDetailed"))
 
             Dim p_OrderByClause As String = " ORDER BY " & View.FeatureKeyMapFeaturesDetailed.Fields.PHYS_BUTTON_SORT.ToString _
@@ -65,8 +65,8 @@ Public Class FeatureKeyMapFeaturesDetailed
         End If
         ' Runs for both branches, so table 0 must always contain PHYS_BUTTON_NUMBER. The
         ' caption comes from the enum name, so "MAP_NAME" becomes "MAP NAME".
-        Common.Display.Properties.IgnoreMultiColumn(ds.Tables(0).Columns(View.FeatureKeyMapFeaturesDetailed.Fields.PHYS_BUTTON_NUMBER.ToString)) = True
-        ds.Tables(0).Columns(View.FeatureKeyMapFeaturesDetailed.Fields.PHYS_BUTTON_NUMBER.ToString).Caption = Replace(SwitchFeatureCode.Fields.MAP_NAME.ToString, "_", " ")
+        Common.Display.Properties.IgnoreMultiColumn(ds.Tables(0).Columns(View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString)) = True
+        ds.Tables(0).Columns(View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString).Caption = Replace(Common.Schema.SwitchFeatureCode.Fields.MAP_NAME.ToString, "_", " ")
 
     End Sub
     ''' <summary>
@@ -124,7 +124,7 @@ Public Class FeatureKeyMapFeaturesDetailed
         Dim b As New DAOHelper.DAOCommandBuilder(doHelper)
         b.AddRawSQLText("SELECT * From " & v.ViewName)
         b.AddRawSQLText(" WHERE ")
-        b.AddSQLExpression(v.Fn(View.FeatureKeyMapFeaturesDetailed.Fields.FEATURE_KEY_MAP_GUID), "=", fkmGUID, DbType.Guid)
+        b.AddSQLExpression(v.Fn(View.FeatureKeyMapFeaturesDetailed.Fields.FkmGUID), "=", fkmGUID, DbType.Guid)
         b.AddRawSQLText(" AND (")
         b.AddSQLExpression(v.Fn(View.FeatureKeyMapFeaturesDetailed.Fields.ADDON_NUMBER), "<=", addon, DbType.Int16)
         b.AddRawSQLText(" OR " & v.Fn(View.FeatureKeyMapFeaturesDetailed.Fields.ADDON_NUMBER, True) & " IS NULL")

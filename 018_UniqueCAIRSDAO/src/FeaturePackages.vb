@@ -35,7 +35,7 @@ Public Class FeaturePackages : Inherits DAOBase
 
     'Add any special relationships
     With helper
-      .PrimarySortField = Common.Schema.FeaturePackages.Fields.Name.ToString
+      .PrimarySortField = Common.Schema.FeaturePackages.Fields.Feature_Package.ToString
 
       .SourceSchema = New Common.Schema.FeaturePackages
       .Actions.SelectKey = "FeaturePackages.SELECT"
@@ -95,7 +95,7 @@ Public Class FeaturePackages : Inherits DAOBase
         ds.Tables.Add(childDt.Copy)
       Next
 
-      Dim fpColumn As DataColumn = ds.Tables("FeaturePackages").Columns(Common.Schema.FeaturePackages.Fields.FeatPkgGroupGUID.ToString)
+      Dim fpColumn As DataColumn = ds.Tables("FeaturePackages").Columns(Common.Schema.FeaturePackages.Fields.Category.ToString)
       ' Links the group column to the feature rows by FeatPkgGUID. DoSelect sets the same link
       ' as a literal string.
       Common.Display.Properties.ColumnChildRelationship(fpColumn) = New Common.Schema.FeaturePackageFeatures().Fn(Common.Schema.FeaturePackageFeatures.Fields.FeatPkgGUID, True)
@@ -115,7 +115,7 @@ Public Class FeaturePackages : Inherits DAOBase
       ' Keying on FeatPkgFeatureGUID makes the table reject duplicate feature rows and lets rows
       ' be found by that value. A missing FeatPkgFeatures table throws here and ends up in
       ' Exception.
-      ds.Tables("FeatPkgFeatures").PrimaryKey = New DataColumn() {ds.Tables("FeatPkgFeatures").Columns(View.FeatPkgFeatures.Fields.FeatPkgFeatureGUID.ToString)}
+      ds.Tables("FeatPkgFeatures").PrimaryKey = New DataColumn() {ds.Tables("FeatPkgFeatures").Columns(View.FeatPkgFeatures.Fields.GUID.ToString)}
 
 
       'Add the Dataset to the model state so it can be used 
@@ -143,7 +143,7 @@ Public Class FeaturePackages : Inherits DAOBase
         ds.Tables.Add(dt.Copy)
       Next
 
-      Dim fpColumn As DataColumn = ds.Tables("FeaturePackages").Columns(Common.Schema.FeaturePackages.Fields.FeatPkgGroupGUID.ToString)
+      Dim fpColumn As DataColumn = ds.Tables("FeaturePackages").Columns(Common.Schema.FeaturePackages.Fields.Category.ToString)
       ' The value is "FeatPkgFeatures.FeatPkgGUID": the table name, then the field name.
       Common.Display.Properties.ColumnChildRelationship(fpColumn) = "FeatPkgFeatures" & "." & Common.Schema.FeaturePackageFeatures.Fields.FeatPkgGUID.ToString
       ' Features are fetched where FeatPkgGUID equals the package GUID, so only this package's
@@ -157,7 +157,7 @@ Public Class FeaturePackages : Inherits DAOBase
           ds.Tables.Add(dt.Copy)
         End If
       Next
-      ds.Tables("FeatPkgFeatures").PrimaryKey = New DataColumn() {ds.Tables("FeatPkgFeatures").Columns(View.FeatPkgFeatures.Fields.FeatPkgFeatureGUID.ToString)}
+      ds.Tables("FeatPkgFeatures").PrimaryKey = New DataColumn() {ds.Tables("FeatPkgFeatures").Columns(View.FeatPkgFeatures.Fields.GUID.ToString)}
 
       ' Hashtable.Add throws if a DataSet entry already exists; the catch stores that as the
       ' exception.
@@ -227,7 +227,7 @@ Public Class FeaturePackages : Inherits DAOBase
 
       'Fix the search group to handle this property
       Dim searchGroup As New Search.Group(Search.SearchOperator.And)
-      searchGroup.AddItemToSearch(New Search.Item(Common.Schema.FeaturePackages.Fields.CategoryGUID.ToString, "=", modState.HashTable("Category"), DbType.Int32, "", Search.SimpleSqlFunctionType.None))
+      searchGroup.AddItemToSearch(New Search.Item(Common.Schema.FeaturePackages.Fields.Category.ToString, "=", modState.HashTable("Category"), DbType.Int32, "", Search.SimpleSqlFunctionType.None))
       searchGroup.AddItemToSearch(New Search.Item(Common.Schema.FeaturePackages.Fields.SwitchGUID.ToString, "=", modState.HashTable("SwitchGUID"), DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 
       Dim tables = ddh.BuildDisplayDataByUserPrivileges("FeaturePackages.Select", m_UserPrivs, searchGroup, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)

@@ -98,18 +98,18 @@ Public Class FinancialSummaryReport
         pCmdBldr.AddRawSQLText(pBillHist.Fn(BilledHistory.Fields.GUID, False) & " as BilledHistoryGUID, ")
         ' Rows are numbered after the account and fiscal year filter, so 1 is the earliest bill of
         ' the year and rownum stands for the month's position in the year.
-        pCmdBldr.AddRawSQLText("ROW_NUMBER() Over(Order By " & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & ") as RowNum, ")
-        pCmdBldr.AddRawSQLText(pBillHist.Fn(BilledHistory.Fields.FY, False) & " as FY, ")
-        pCmdBldr.AddRawSQLText("YEAR(" & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & ") as [Year], ")
-        pCmdBldr.AddRawSQLText("MONTH(" & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & ") as [Month], ")
+        pCmdBldr.AddRawSQLText("ROW_NUMBER() Over(Order By " & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & ") as RowNum, ")
+        pCmdBldr.AddRawSQLText(pBillHist.Fn(BilledHistory.Fields.Fiscal_Year, False) & " as FY, ")
+        pCmdBldr.AddRawSQLText("YEAR(" & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & ") as [Year], ")
+        pCmdBldr.AddRawSQLText("MONTH(" & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & ") as [Month], ")
         pCmdBldr.AddRawSQLText("ISNULL(f.funding,0) as Funded_Amount, ")
-        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Onetime_Charge, False) & ",0) as Onetime_Charge, ")
-        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Recurring_Charge, False) & ",0) as Recurring_Charge, ")
-        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Call_Charge, False) & ",0) as Call_Charge, ")
-        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Adjustment, False) & ",0) as Adjustment, ")
+        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_OneTime_Charge, False) & ",0) as Onetime_Charge, ")
+        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Recurring_Charge, False) & ",0) as Recurring_Charge, ")
+        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Call_Charge, False) & ",0) as Call_Charge, ")
+        pCmdBldr.AddRawSQLText("ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Adjustment_Charge, False) & ",0) as Adjustment, ")
         ' The inner GROUP BY includes h.guid, so this SUM covers a single bill and gives that
         ' bill's total.
-        pCmdBldr.AddRawSQLText("SUM(ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Onetime_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Recurring_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Call_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Adjustment, False) & ",0)) as Total_Charge,")
+        pCmdBldr.AddRawSQLText("SUM(ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_OneTime_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Recurring_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Call_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Adjustment_Charge, False) & ",0)) as Total_Charge,")
         pCmdBldr.AddRawSQLText("ytda.All_Charges_YTD,")
         pCmdBldr.AddRawSQLText("ytdr.Recurring_Call_Charges_YTD,")
         ' The balance is the funding effective by this bill's date minus all charges up to this
@@ -118,18 +118,18 @@ Public Class FinancialSummaryReport
         pCmdBldr.AddRawSQLText("From " & pBillHist.TableName & " h ")
         ' Only funding rows whose Effective_To_Date is on or before this bill's Billed_To_Date are
         ' summed; with no such rows, ISNULL turns the result into 0.
-        pCmdBldr.AddRawSQLText("Cross Apply (Select SUM(ISNULL(" & pFunding.Fn(BillingAccountFunding.Fields.Funding_Amount, False) & ",0)) as funding From " & pFunding.TableName & " WHERE " & pFunding.Fn(BillingAccountFunding.Fields.BillingAccountGUID, False) & "=@AccountGUID AND " & pFunding.Fn(BillingAccountFunding.Fields.Effective_To_Date, False) & "<=" & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & " AND " & pBillHist.Fn(BilledHistory.Fields.FY, False) & "=@FiscalYear) f ")
+        pCmdBldr.AddRawSQLText("Cross Apply (Select SUM(ISNULL(" & pFunding.Fn(Common.Schema.BillingAccountFunding.Fields.Net_Payment, False) & ",0)) as funding From " & pFunding.TableName & " WHERE " & pFunding.Fn(Common.Schema.BillingAccountFunding.Fields.BillingAccountGUID, False) & "=@AccountGUID AND " & pFunding.Fn(Common.Schema.BillingAccountFunding.Fields.Effective_To_Date, False) & "<=" & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & " AND " & pBillHist.Fn(BilledHistory.Fields.Fiscal_Year, False) & "=@FiscalYear) f ")
         ' A running total up to and including this bill's date. Bills sharing the same date all
         ' get the same total.
-        pCmdBldr.AddRawSQLText("Cross Apply (Select SUM(ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Onetime_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Call_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Recurring_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Adjustment, False) & ",0)) AS All_Charges_YTD " & "FROM " & pBillHist.TableName & " WHERE " & pBillHist.Fn(BilledHistory.Fields.BillingAccountGUID, False) & "=@AccountGUID AND (" & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & "<= h.Bill_To_Date) AND " & _
-                            pBillHist.Fn(BilledHistory.Fields.FY, False) & "=@FiscalYear) ytda ")
+        pCmdBldr.AddRawSQLText("Cross Apply (Select SUM(ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_OneTime_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Call_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Recurring_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Adjustment_Charge, False) & ",0)) AS All_Charges_YTD " & "FROM " & pBillHist.TableName & " WHERE " & pBillHist.Fn(BilledHistory.Fields.BillingAccountGUID, False) & "=@AccountGUID AND (" & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & "<= h.Bill_To_Date) AND " & _
+                            pBillHist.Fn(BilledHistory.Fields.Fiscal_Year, False) & "=@FiscalYear) ytda ")
         ' Same running window as ytda, but only recurring and call charges; this is the base for
         ' the projection.
-        pCmdBldr.AddRawSQLText("Cross Apply (Select SUM(ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Call_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Recurring_Charge, False) & ",0)) as Recurring_Call_Charges_YTD FROM " & pBillHist.TableName & " WHERE " & pBillHist.Fn(BilledHistory.Fields.BillingAccountGUID, False) & "=@AccountGUID AND (" & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & "<= h.Bill_To_Date) AND " & pBillHist.Fn(BilledHistory.Fields.FY, False) & "=@FiscalYear) ytdr ")
-        pCmdBldr.AddRawSQLText(" WHERE h.BillingAccountGUID=@AccountGUID AND " & pBillHist.Fn(BilledHistory.Fields.FY, False) & "=@FiscalYear")
+        pCmdBldr.AddRawSQLText("Cross Apply (Select SUM(ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Call_Charge, False) & ",0) + ISNULL(" & pBillHist.Fn(BilledHistory.Fields.Total_Recurring_Charge, False) & ",0)) as Recurring_Call_Charges_YTD FROM " & pBillHist.TableName & " WHERE " & pBillHist.Fn(BilledHistory.Fields.BillingAccountGUID, False) & "=@AccountGUID AND (" & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & "<= h.Bill_To_Date) AND " & pBillHist.Fn(BilledHistory.Fields.Fiscal_Year, False) & "=@FiscalYear) ytdr ")
+        pCmdBldr.AddRawSQLText(" WHERE h.BillingAccountGUID=@AccountGUID AND " & pBillHist.Fn(BilledHistory.Fields.Fiscal_Year, False) & "=@FiscalYear")
         ' Grouping by the bill GUID keeps one row per bill, so the aggregates above act per row
         ' and not across bills.
-        pCmdBldr.AddRawSQLText(" GROUP BY f.funding, ytda.All_Charges_YTD, ytdr.Recurring_Call_Charges_YTD, h.guid, " & pBillHist.Fn(BilledHistory.Fields.Adjustment, False) & "," & pBillHist.Fn(BilledHistory.Fields.Billed_To_Date, False) & "," & pBillHist.Fn(BilledHistory.Fields.Call_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.Onetime_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.Recurring_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.FY, False))
+        pCmdBldr.AddRawSQLText(" GROUP BY f.funding, ytda.All_Charges_YTD, ytdr.Recurring_Call_Charges_YTD, h.guid, " & pBillHist.Fn(BilledHistory.Fields.Adjustment_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.Bill_To_Date, False) & "," & pBillHist.Fn(BilledHistory.Fields.Total_Call_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.Total_OneTime_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.Total_Recurring_Charge, False) & "," & pBillHist.Fn(BilledHistory.Fields.Fiscal_Year, False))
         pCmdBldr.AddRawSQLText(") r ")
         pCmdBldr.AddRawSQLText("group by ")
         pCmdBldr.AddRawSQLText("r." & ColumnText(CN.FY) & ",")
@@ -177,16 +177,16 @@ Public Class FinancialSummaryReport
 
     Private Sub SetExtendedColumnProperties(table As DataTable)
         Dim col As DataColumn
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Funded_Amount.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Onetime_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Recurring_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Call_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Adjustment.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Total_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.All_Charges_YTD.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Recurring_Call_Charges_YTD.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Current_Balance.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
-        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Projected_Balance.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Curency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Funded_Amount.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Onetime_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Recurring_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Call_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Adjustment.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Total_Charge.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.All_Charges_YTD.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Recurring_Call_Charges_YTD.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Current_Balance.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(CN.Projected_Balance.ToString)) = CoreBase.Binding.ADONet.Properties.DataFormat.Currency
 
         ' Captions use spaces for display, while column names keep their underscores so lookups by
         ' CN names still match.

@@ -36,7 +36,7 @@ Public Class GeneralTask
       .BilledAssignmentAssocSchema = BilledAssociation
       ' Billed assignments identify a general task by its order number and site.
       .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, False)
-      .BilledAssignmentSiteNameField = schema.Fn(CairsSchema.GeneralTaskMain.Fields.Site, False)
+      .BilledAssignmentSiteNameField = schema.Fn(CairsSchema.GeneralTaskMain.Fields.SiteGUID, False)
     End With
     Return HelperSettings
   End Function 'Settings
@@ -96,7 +96,7 @@ Public Class GeneralTask
                     ({23} IS NULL)) AS {24} ON {25} = {26}
 
         WHERE ", _
-    schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.ExternalOrderGuid, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.Site, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, True), _
+    schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.ExternalOrderGuid, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.SiteGUID, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, True), _
     schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.AssociatedOrderNumber, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.AssociatedSite, True), schema.ActiveAccounts_AccountGuid, schema.AccountGuid, _
     schema.generalTaskMain.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBillingAcctGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.BillingAcctGUID, True), schema.AccountGuid _
     , schema.BilledAss.TableName, schema.BilledAssAccnt.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssignmentGUID, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssBAGuid, True) _
@@ -147,14 +147,14 @@ Public Class GeneralTask
     For Each row In primaryDataTable.Rows
       Dim primaryValue As String = StringManip.ObjectToString(row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, False)))
       If primaryValue = String.Empty OrElse primaryValue = "Automatic By Setting" Then
-        Dim generateNumber As String = StandardActions.GenerateNumber(AutoNumberSchema.Component.GeneralTask)
+        Dim generateNumber As String = StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.GeneralTask)
         row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, False)) = generateNumber
       End If
 
     Next
 
     ' The base insert runs only when this call returns False.
-    If Not DoInsert_ManageOrderPackageComponentAssoc(p_modelState, CairsSchema.GeneralTaskMain.Fields.Site.ToString, _
+    If Not DoInsert_ManageOrderPackageComponentAssoc(p_modelState, CairsSchema.GeneralTaskMain.Fields.SiteGUID.ToString, _
       CairsSchema.WorkPackage.Fields.PackageComponentsAssocOrderNumberID, True) Then
 
       MyBase.DoInsert(p_modelState)
@@ -166,7 +166,7 @@ Public Class GeneralTask
   Protected Overrides Sub DoInsertBegin(p_modelState As ModelState)
     ' The flag is stored under the same text that DoInsert replaces as a placeholder, and before
     ' the base begin step runs.
-    Dim autoVer As Boolean = StandardActions.IsAutoNumberEnabled(AutoNumberSchema.Component.GeneralTask)
+    Dim autoVer As Boolean = StandardActions.IsAutoNumberEnabled(DTO.Table.AutoNumberSchema.Component.GeneralTask)
     p_modelState.HashTable("Automatic By Setting") = autoVer
 
     MyBase.DoInsertBegin(p_modelState)
@@ -236,7 +236,7 @@ Public Class GeneralTaskType
       .Displays.ListClass = New Cairs.Common.Display.Keys.GeneralTaskType.DisplayList
 
       ' BilledAssignment settings 
-      .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskType.Fields.GeneralTaskType, False)
+      .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskType.Fields.General_Task_Type, False)
     End With
     Return HelperSettings
   End Function 'Settings

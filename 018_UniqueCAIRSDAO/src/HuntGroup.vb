@@ -215,20 +215,20 @@ Public Class HuntGroup
            Dim da As DbDataAdapter
            Dim dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
            ' grpMem holds the group table schema and grp holds the member view.
-           Dim grpMem As New SwitchHuntGroup, grp As New View.SwitchHuntGroupMemberView
+           Dim grpMem As New Schema.SwitchHuntGroup, grp As New View.SwitchHuntGroupMemberView
            da = dbHelper.GetAdapterWithCommandBuilder
            Dim cnn As DbConnection = dbHelper.DB.CreateConnection
            Dim dcb As New DAOHelper.DAOCommandBuilder(dbHelper)
-           dcb.AddRawSQLText("SELECT " & grpMem.Fn(SwitchHuntGroup.Fields.GUID, True) & "," & grpMem.Fn(SwitchHuntGroup.Fields.Name, True))
+           dcb.AddRawSQLText("SELECT " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.GUID, True) & "," & grpMem.Fn(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name, True))
            dcb.AddRawSQLText(" FROM " & grp.ViewName & " INNER JOIN ")
-           dcb.AddRawSQLText(grpMem.TableName & " ON " & grp.Fn(SwitchHuntGroupMemberView.Fields.NumberGUID) & " = " & grpMem.Fn(SwitchHuntGroup.Fields.GUID, True))
+           dcb.AddRawSQLText(grpMem.TableName & " ON " & grp.Fn(SwitchHuntGroupMemberView.Fields.NumberGUID) & " = " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.GUID, True))
            dcb.AddRawSQLText(" WHERE ")
-           dcb.AddSQLExpression(grpMem.Fn(SwitchHuntGroup.Fields.SwitchGUID, False), "=", switchGuid, DbType.Guid)
+           dcb.AddSQLExpression(grpMem.Fn(Schema.SwitchHuntGroup.Fields.SwitchGUID, False), "=", switchGuid, DbType.Guid)
            dcb.AddRawSQLText(" AND ")
            ' For example, "12" matches "1234" and "5120". An empty extension matches every
            ' member. A % or _ in the input acts as a LIKE wildcard.
            dcb.AddSQLExpression(grp.Fn(SwitchHuntGroupMemberView.Fields.Number), " LIKE ", "%" & exten & "%", DbType.String)
-           dcb.AddRawSQLText(" Order By " & grpMem.Fn(SwitchHuntGroup.Fields.Name, False))
+           dcb.AddRawSQLText(" Order By " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name, False))
            da.SelectCommand = dcb.BuildDbCommand
            da.SelectCommand.Connection = cnn
            ' The result has one row per matching member, so a group can appear more than once.
@@ -246,7 +246,7 @@ Public Class HuntGroup
        Public Function HuntGroupsBySwitch(ByVal switchGuid As Guid, p_userPrivs As Common.Privileges) As Hashtable
            Dim ms As New ModelState("HuntGroup.LIST")
            Dim switchGuidSearchGroup As New Search.Group
-           switchGuidSearchGroup.AddItemToSearch(New Search.Item(SwitchHuntGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid))
+           switchGuidSearchGroup.AddItemToSearch(New Search.Item(Schema.SwitchHuntGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid))
            ms.HashTable.Add("SearchController_SearchGroup", switchGuidSearchGroup)
            ProcessRequest(ms, p_userPrivs)
            Dim ds As DataSet = ms.HashTable("DataSet")
@@ -255,7 +255,7 @@ Public Class HuntGroup
            Else
                Dim ht As New Hashtable
                For x As Integer = 0 To ds.Tables(HUNT_GROUP_TABLE).Rows.Count - 1
-                   ht.Add(ds.Tables(HUNT_GROUP_TABLE).Rows(x).Item(SwitchHuntGroup.Fields.Name.ToString), ds.Tables(HUNT_GROUP_TABLE).Rows(x).Item(SwitchHuntGroup.Fields.GUID.ToString))
+                   ht.Add(ds.Tables(HUNT_GROUP_TABLE).Rows(x).Item(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString), ds.Tables(HUNT_GROUP_TABLE).Rows(x).Item(Schema.SwitchHuntGroup.Fields.GUID.ToString))
                Next
                Return ht
            End If

@@ -50,7 +50,7 @@ Public Class HuntGroupMember
        ''' </summary>
        Private Sub DoSelectByNumber(ByVal p_modelState As ModelState)
            ' The OR group matches a member whose NumberGUID equals any of the GUIDs added below.
-           Dim numbers As New Search.Group(Search.SearchOperator.OrOp)
+           Dim numbers As New Search.Group(Search.SearchOperator.[OR])
            If p_modelState.HashTable.ContainsKey("GUID") Then
                numbers.AddItemToSearch(New Utilities.Search.Item(SwitchHuntGroupMember.Fields.NumberGUID.ToString, "=", p_modelState.HashTable.Item("GUID"), DbType.Guid))
                Dim dbh = New DisplayBuilderHelper
@@ -121,7 +121,7 @@ Public Class HuntGroupMember
            If Not p_modelState.HashTable.Contains("GUID") Then Throw New ArgumentNullException("GUID is a required field")
            If Not p_modelState.HashTable.Contains("SwitchGUID") Then Throw New NullReferenceException("SwitchGUID is a required field")
 
-           Dim recordsView As SwitchSyncProject.RecordsToSync = SwitchSyncProject.RecordsToSync.MismatchedOnly
+           Dim recordsView As DTO.Table.SwitchSyncProject.RecordsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.MismatchedOnly
            ' A caller can ask for a different set of records than MismatchedOnly.
            If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then recordsView = p_modelState.HashTable("SwitchDataSync.RecordsToSync")
            Dim modelCustomerGUID As Guid = p_modelState.HashTable.Item("GUID")
@@ -233,10 +233,10 @@ Public Class HuntGroupMember
 
        Private Function DeleteSwitchHuntGroup_GUIDCommand(ByVal doHelper As DAOHelper, switchHuntGroupUID As Guid) As DbCommand
            Dim cb As New DAOCommandBuilder(doHelper)
-           Dim SwitchHuntGroupSchema As New SwitchHuntGroup
+           Dim SwitchHuntGroupSchema As New Schema.SwitchHuntGroup
            cb.AddRawSQLText("DELETE FROM " & SwitchHuntGroupSchema.TableName)
            cb.AddRawSQLText(" WHERE ")
-           cb.AddSQLExpression(SwitchHuntGroupSchema.Fn(SwitchHuntGroup.Fields.GUID), "=", switchHuntGroupUID, DbType.Guid)
+           cb.AddSQLExpression(SwitchHuntGroupSchema.Fn(Schema.SwitchHuntGroup.Fields.GUID), "=", switchHuntGroupUID, DbType.Guid)
            Return cb.BuildDbCommand
        End Function
 

@@ -17,7 +17,7 @@ Public Class Import
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As New DAOBaseHelper(New Common.Actions.Import, "Import")
-        daoSettings.PrimarySortField = ImportProject.Fields.Name.ToString
+        daoSettings.PrimarySortField = ImportProject.Fields.ProjectName.ToString
 
         daoSettings.SourceSchema = New ImportProject
         daoSettings.Displays.InsertUpdate = "Import.InsertUpdate"
@@ -46,10 +46,10 @@ Public Class Import
         ' Each distinct connection string is both the key and the display text. The table is
         ' named "DropDown_" plus the field name.
         daoCB.AddRawSQLText("SELECT DISTINCT ")
-        daoCB.AddRawSQLText(ip.Fn(ImportProject.Fields.ImportConnectionString))
+        daoCB.AddRawSQLText(ip.Fn(ImportProject.Fields.ConnString))
         daoCB.AddRawSQLText(" AS ValueKEY")
         daoCB.AddCommaToSQLText()
-        daoCB.AddRawSQLText(ip.Fn(ImportProject.Fields.ImportConnectionString))
+        daoCB.AddRawSQLText(ip.Fn(ImportProject.Fields.ConnString))
         daoCB.AddRawSQLText(" AS DataVALUE")
         daoCB.AddRawSQLText(" FROM ")
         daoCB.AddRawSQLText(ImportProject.TblName)
@@ -61,7 +61,7 @@ Public Class Import
             daoCB.AddSQLExpression(ip.Fn(ImportProject.Fields.Helper_ActionClassName), "=", p_ModelState.HashTable("RestrictedActionClassName").ToString, DbType.String)
         End If
 
-        Dim importProjT As DataTable = daoHelper.FillDataTable(daoCB.BuildDbCommand(True), "DropDown_" + ImportProject.Fields.ImportConnectionString.ToString)
+        Dim importProjT As DataTable = daoHelper.FillDataTable(daoCB.BuildDbCommand(True), "DropDown_" + ImportProject.Fields.ConnString.ToString)
         ' DataSet.Tables.Add throws DuplicateNameException if a table with that name is
         ' already present.
         DirectCast(p_ModelState.HashTable("DataSet"), DataSet).Tables.Add(importProjT)
@@ -90,7 +90,7 @@ Public Class Import
         ' MyBase.DoDelete removes last.
         daoCB.AddRawSQLText(ImportFieldAssoc.TblName)
         daoCB.AddRawSQLText(" WHERE ")
-        daoCB.AddSQLExpression(ifa.Fn(ImportFieldAssoc.Fields.ImportProject_GUID), "=", importProjGUID, DbType.Guid)
+        daoCB.AddSQLExpression(ifa.Fn(ImportFieldAssoc.Fields.ImportProjGUID), "=", importProjGUID, DbType.Guid)
 
         daoHelper.DB.ExecuteNonQuery(daoCB.BuildDbCommand)
 
@@ -102,7 +102,7 @@ Public Class Import
         daoCB.AddRawSQLText("DELETE FROM ")
         daoCB.AddRawSQLText(ImportDependencyAssoc.TblName)
         daoCB.AddRawSQLText(" WHERE ")
-        daoCB.AddSQLExpression(ImportDependencyAssoc.Fields.Project_GUID.ToString, "=", importProjGUID, DbType.Guid)
+        daoCB.AddSQLExpression(ImportDependencyAssoc.Fields.ImportProjGUID.ToString, "=", importProjGUID, DbType.Guid)
 
         daoHelper.DB.ExecuteNonQuery(daoCB.BuildDbCommand)
 

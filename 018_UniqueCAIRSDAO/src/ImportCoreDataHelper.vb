@@ -256,8 +256,8 @@ Public Class ImportCoreDataHelper
                                     p_trans As System.Data.Common.DbTransaction,
                                     helperResults As ImportCoreData.Results) As Boolean
     Dim result As Boolean = True
-    Dim vbSchema As New SetTypeVirtualButton
-    Dim btnSchema As New SetTypeButton
+    Dim vbSchema As New Schema.SetTypeVirtualButton
+    Dim btnSchema As New Schema.SetTypeButton
 
     Dim dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
     Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
@@ -266,13 +266,13 @@ Public Class ImportCoreDataHelper
     helperResults.DefaultDataToImportForNewRow = "Delete records from: " & vbSchema.TableName
 
     cmdBuilder.AddRawSQLText("DELETE FROM " & vbSchema.TableName)
-    cmdBuilder.AddRawSQLText(" WHERE " & vbSchema.Fn(SetTypeVirtualButton.Fields.SETTYPEBUTTON_GUID))
-    cmdBuilder.AddRawSQLText(" " & "IN " & "(SELECT " & btnSchema.TableName & "." & btnSchema.Fn(SetTypeButton.Fields.GUID))
+    cmdBuilder.AddRawSQLText(" WHERE " & vbSchema.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID))
+    cmdBuilder.AddRawSQLText(" " & "IN " & "(SELECT " & btnSchema.TableName & "." & btnSchema.Fn(Schema.SetTypeButton.Fields.GUID))
     cmdBuilder.AddRawSQLText(" FROM ")
     cmdBuilder.AddRawSQLText(btnSchema.TableName)
     cmdBuilder.AddRawSQLText(" WHERE ")
-    cmdBuilder.AddSQLExpression(btnSchema.TableName & "." & btnSchema.Fn(SetTypeButton.Fields.SETTYPE_GUID), "=",
-                                btnSchema.Fn(SetTypeButton.Fields.SETTYPE_GUID), SetTypeGUID, DbType.Guid)
+    cmdBuilder.AddSQLExpression(btnSchema.TableName & "." & btnSchema.Fn(Schema.SetTypeButton.Fields.SetTypeGUID), "=",
+                                btnSchema.Fn(Schema.SetTypeButton.Fields.SetTypeGUID), SetTypeGUID, DbType.Guid)
     cmdBuilder.AddRawSQLText(")")
     Dim cmd As DbCommand = cmdBuilder.BuildDbCommand
     adapter.DeleteCommand = cmd
@@ -289,7 +289,7 @@ Public Class ImportCoreDataHelper
                                     p_trans As System.Data.Common.DbTransaction,
                                     helperResults As ImportCoreData.Results) As Boolean
     Dim result As Boolean = True
-    Dim btnSchema As New SetTypeButton
+    Dim btnSchema As New Schema.SetTypeButton
 
     Dim dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
     Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
@@ -299,8 +299,8 @@ Public Class ImportCoreDataHelper
 
     cmdBuilder.AddRawSQLText("DELETE FROM " & btnSchema.TableName)
     cmdBuilder.AddRawSQLText(" WHERE ")
-    cmdBuilder.AddSQLExpression(btnSchema.TableName & "." & btnSchema.Fn(SetTypeButton.Fields.SETTYPE_GUID), "=",
-                                btnSchema.Fn(SetTypeButton.Fields.SETTYPE_GUID), SetTypeGUID, DbType.Guid)
+    cmdBuilder.AddSQLExpression(btnSchema.TableName & "." & btnSchema.Fn(Schema.SetTypeButton.Fields.SetTypeGUID), "=",
+                                btnSchema.Fn(Schema.SetTypeButton.Fields.SetTypeGUID), SetTypeGUID, DbType.Guid)
 
     Dim cmd As DbCommand = cmdBuilder.BuildDbCommand
     adapter.DeleteCommand = cmd
@@ -477,7 +477,7 @@ Public Class ImportCoreDataHelper
           ' Imported section GUIDs are translated through sectionsDictionary before comparing,
           ' so a row that differs only by the old section GUID counts as identical. A GUID
           ' missing from the map leaves sectionGUID empty, and the raw value is compared.
-          If sectionsDictionary IsNot Nothing AndAlso cairsColumn.ColumnName = DirectCast(SwitchFeatureCode.Fields.MaintenanceSectionGUID, SwitchFeatureCode.Fields).ToString AndAlso GuidHelper.ObjectToGuid(p_ImportRow(cairsColumn.ColumnName)) <> Guid.Empty Then
+          If sectionsDictionary IsNot Nothing AndAlso cairsColumn.ColumnName = DirectCast(Schema.SwitchFeatureCode.Fields.MaintenanceSectionGUID, Schema.SwitchFeatureCode.Fields).ToString AndAlso GuidHelper.ObjectToGuid(p_ImportRow(cairsColumn.ColumnName)) <> Guid.Empty Then
             Dim sectionGUID As Guid
             sectionsDictionary.TryGetValue(CType(p_ImportRow(cairsColumn.ColumnName), Guid), sectionGUID)
             If sectionGUID <> Guid.Empty Then
@@ -508,7 +508,7 @@ Public Class ImportCoreDataHelper
     Dim newRow As DataRow = p_CairsDataTable.NewRow
     For Each column As DataColumn In p_CairsDataTable.Columns
       If p_ImportRow.Table.Columns.Contains(column.ColumnName) Then
-        If sectionsDictionary IsNot Nothing AndAlso column.ColumnName = DirectCast(SwitchFeatureCode.Fields.MaintenanceSectionGUID, SwitchFeatureCode.Fields).ToString AndAlso GuidHelper.ObjectToGuid(p_ImportRow(column.ColumnName)) <> Guid.Empty Then
+        If sectionsDictionary IsNot Nothing AndAlso column.ColumnName = DirectCast(Schema.SwitchFeatureCode.Fields.MaintenanceSectionGUID, Schema.SwitchFeatureCode.Fields).ToString AndAlso GuidHelper.ObjectToGuid(p_ImportRow(column.ColumnName)) <> Guid.Empty Then
           Dim sectionGUID As Guid
           sectionsDictionary.TryGetValue(CType(p_ImportRow(column.ColumnName), Guid), sectionGUID)
           If sectionGUID <> Guid.Empty Then
@@ -697,15 +697,15 @@ Public Class ImportCoreDataHelper
     ' Orders SetType rows so every base set type comes before the rows that name it, letting
     ' inserts run parent first. Example: A (no base), B (base A), C (base B) and D (base
     ' missing) give A, B, C. D is reported and dropped, so it is not written.
-    Dim setTypeSchema As New SetType
+    Dim setTypeSchema As New Schema.SetType
 
     ' Find the root rows
     Dim tempTable As DataTable = dt.Copy
-    Dim dv As New DataView(tempTable, String.Empty, setTypeSchema.Fn(SetType.Fields.BASESETTYPE_GUID), DataViewRowState.CurrentRows)
+    Dim dv As New DataView(tempTable, String.Empty, setTypeSchema.Fn(Schema.SetType.Fields.Base_Set_Type), DataViewRowState.CurrentRows)
     Dim parents As New List(Of DataRow)
     Dim unprocessedRows As New List(Of DataRow)
-    Dim fnBaseSetTypeGUID As String = setTypeSchema.Fn(SetType.Fields.BASESETTYPE_GUID)
-    Dim fnGUID As String = setTypeSchema.Fn(SetType.Fields.GUID)
+    Dim fnBaseSetTypeGUID As String = setTypeSchema.Fn(Schema.SetType.Fields.Base_Set_Type)
+    Dim fnGUID As String = setTypeSchema.Fn(Schema.SetType.Fields.GUID)
     For Each dr As DataRow In tempTable.Rows
       If Not parents.Contains(dr) Then
         unprocessedRows.Add(dr)
@@ -726,7 +726,7 @@ Public Class ImportCoreDataHelper
     Next
 
     ' Display error for the remaining rows: orphans, circular references etc.
-    Dim fnName As String = setTypeSchema.Fn(SetType.Fields.NAME)
+    Dim fnName As String = setTypeSchema.Fn(Schema.SetType.Fields.Set_Type_Name)
     For Each dr As DataRow In unprocessedRows
       helperResults.NewRow(setTypeSchema.TableName + ": Skipped record '" + StringManip.ObjectToString(dr(fnName)) + "' because it has an invalid Base Set Type.")
     Next

@@ -8,7 +8,7 @@ Public Class ImportDependencyAssociation
 
   Private Shared Function Settings() As DAOBaseHelper
     Dim c = New DAOBaseHelper(New Common.Actions.ImportDependencyAssociation(), "ImportDependencyAssociation")
-    c.PrimarySortField = Schema.ImportDependencyAssoc.Fields.ImportProjectGUID.ToString
+    c.PrimarySortField = Schema.ImportDependencyAssoc.Fields.ImportProjGUID.ToString
     c.SourceSchema = New Schema.ImportDependencyAssoc()
     c.Displays.InsertUpdate = "ImportDependencyAssociation.InsertUpdate"
     c.Displays.List = "ImportDependencyAssociation.List"
@@ -28,7 +28,7 @@ Public Class ImportDependencyAssociation
       Try
         ' A missing DataSet, table or row, or a value that is not a GUID, all surface as this
         ' one error with the cause kept as the inner exception.
-        importProjectGUID = CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables(Schema.ImportDependencyAssoc.TblName).Rows(0).Item(Schema.ImportDependencyAssoc.Fields.ImportProjectGUID.ToString), Guid)
+        importProjectGUID = CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables(Schema.ImportDependencyAssoc.TblName).Rows(0).Item(Schema.ImportDependencyAssoc.Fields.ImportProjGUID.ToString), Guid)
       Catch ex As Exception
         Throw New Exception("Import Project GUID not found", ex)
       End Try
@@ -36,7 +36,7 @@ Public Class ImportDependencyAssociation
       cmdBuilder.AddRawSQLText(Schema.ImportDependencyAssoc.TblName)
 
       cmdBuilder.AddRawSQLText(" WHERE ")
-      cmdBuilder.AddSQLExpression(assocSchema.Fn(Schema.ImportDependencyAssoc.Fields.ImportProjectGUID, False), "=", importProjectGUID, DbType.Guid)
+      cmdBuilder.AddSQLExpression(assocSchema.Fn(Schema.ImportDependencyAssoc.Fields.ImportProjGUID, False), "=", importProjectGUID, DbType.Guid)
 
       ' The delete must run before the base insert, or it would remove the rows just added.
       db.DB.ExecuteNonQuery(cmdBuilder.BuildDbCommand(True))

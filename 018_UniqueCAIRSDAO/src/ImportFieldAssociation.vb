@@ -15,7 +15,7 @@ Public Class ImportFieldAssociation
 
   Private Shared Function Settings() As DAOBase.DAOBaseHelper
     Dim objSettings As New DAOBase.DAOBaseHelper(New Common.Actions.ImportFieldAssociation, "ImportFieldAssociation")
-    objSettings.PrimarySortField = Common.Schema.ImportFieldAssoc.Fields.ImportProjectGUID.ToString
+    objSettings.PrimarySortField = Common.Schema.ImportFieldAssoc.Fields.ImportProjGUID.ToString
     objSettings.SourceSchema = New Common.Schema.ImportFieldAssoc
     objSettings.Displays.InsertUpdate = "ImportFieldAssociation.InsertUpdate"
     objSettings.Displays.List = "ImportFieldAssociation.List"
@@ -38,7 +38,7 @@ Public Class ImportFieldAssociation
     Dim sch As New Common.Schema.ImportFieldAssoc
     Dim tmpGUID As Guid
     Try
-      tmpGUID = CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables(Common.Schema.ImportFieldAssoc.TblName).Rows(0)(Common.Schema.ImportFieldAssoc.Fields.ImportProjectGUID.ToString), Guid)
+      tmpGUID = CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables(Common.Schema.ImportFieldAssoc.TblName).Rows(0)(Common.Schema.ImportFieldAssoc.Fields.ImportProjGUID.ToString), Guid)
     Catch ex As Exception
       ' A missing table, an empty table or a non-Guid value all end up here.
       Throw New Exception("Import Project GUID not found", ex)
@@ -46,7 +46,7 @@ Public Class ImportFieldAssociation
     sqlBuilder.AddRawSQLText("DELETE FROM ")
     sqlBuilder.AddRawSQLText(Common.Schema.ImportFieldAssoc.TblName)
     sqlBuilder.AddRawSQLText(" WHERE ")
-    sqlBuilder.AddSQLExpression(sch.Fn(Common.Schema.ImportFieldAssoc.Fields.ImportProjectGUID, False), "=", tmpGUID, DbType.Guid)
+    sqlBuilder.AddSQLExpression(sch.Fn(Common.Schema.ImportFieldAssoc.Fields.ImportProjGUID, False), "=", tmpGUID, DbType.Guid)
     objHelper.DB.ExecuteNonQuery(sqlBuilder.BuildDbCommand(True))
 
     MyBase.DoInsert(p_modelState)
@@ -71,7 +71,7 @@ Public Class ImportFieldAssociation
     sqlBuilder.AddRawSQLText("SELECT * FROM ")
     sqlBuilder.AddRawSQLText(Common.Schema.ImportFieldAssoc.TblName)
     sqlBuilder.AddRawSQLText(" WHERE ")
-    sqlBuilder.AddSQLExpression(New Common.Schema.ImportFieldAssoc().Fn(Common.Schema.ImportFieldAssoc.Fields.ImportProjectGUID, False), "=", tmpGUID, DbType.Guid)
+    sqlBuilder.AddSQLExpression(New Common.Schema.ImportFieldAssoc().Fn(Common.Schema.ImportFieldAssoc.Fields.ImportProjGUID, False), "=", tmpGUID, DbType.Guid)
     'EXECUTE QUERY and pull into a datatable
     Dim objDataSet As New DataSet
     objDataSet.Tables.Add(objHelper.FillDataTable(sqlBuilder.BuildDbCommand(True), Common.Schema.ImportFieldAssoc.TblName, False, False))
@@ -80,7 +80,7 @@ Public Class ImportFieldAssociation
     sqlBuilder.AddRawSQLText("SELECT * FROM ")
     sqlBuilder.AddRawSQLText(Common.Schema.ImportDependencyAssoc.TblName)
     sqlBuilder.AddRawSQLText(" WHERE ")
-    sqlBuilder.AddSQLExpression(New Common.Schema.ImportDependencyAssoc().Fn(Common.Schema.ImportDependencyAssoc.Fields.ImportProjectGUID, False), "=", tmpGUID, DbType.Guid)
+    sqlBuilder.AddSQLExpression(New Common.Schema.ImportDependencyAssoc().Fn(Common.Schema.ImportDependencyAssoc.Fields.ImportProjGUID, False), "=", tmpGUID, DbType.Guid)
     objDataSet.Tables.Add(objHelper.FillDataTable(sqlBuilder.BuildDbCommand(True), Common.Schema.ImportDependencyAssoc.TblName, False, False))
 
     p_modelState.HashTable("DataSet") = objDataSet

@@ -50,7 +50,7 @@ Public Class ImportLog
         cmdBuilder.AddCommaToSQLText()
         cmdBuilder.AddRawSQLText(ImportProject.Fields.ProjectNumber.ToString)
         cmdBuilder.AddCommaToSQLText()
-        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ImportDateTime.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ActivityDate.ToString)
         cmdBuilder.AddCommaToSQLText()
         cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.FileName, True))
         cmdBuilder.AddCommaToSQLText()
@@ -59,7 +59,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText("(SELECT COUNT(*) FROM ")
         cmdBuilder.AddRawSQLText("ImportLogDetail")
         cmdBuilder.AddRawSQLText(" WHERE ")
-        cmdBuilder.AddRawSQLText(New ImportLogDetail().Fn(ImportLogDetail.Fields.MainID_FK, False))
+        cmdBuilder.AddRawSQLText(New ImportLogDetail().Fn(ImportLogDetail.Fields.ImportLogMainGUID, False))
         cmdBuilder.AddRawSQLText("=")
         cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.RecordGUID, True))
         cmdBuilder.AddRawSQLText(")")
@@ -76,7 +76,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText(New ImportProject().Fn(ImportProject.Fields.RecordGUID, True))
 
         cmdBuilder.AddRawSQLText(" ORDER BY ")
-        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ImportDateTime.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ActivityDate.ToString)
         cmdBuilder.AddRawSQLText(" DESC")
 
         Dim ds As New DataSet
@@ -121,7 +121,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText("ImportLogDetail")
 
         cmdBuilder.AddRawSQLText(" WHERE ")
-        cmdBuilder.AddRawSQLText(Schema.ImportLogDetail.Fields.MainID_FK.ToString)
+        cmdBuilder.AddRawSQLText(Schema.ImportLogDetail.Fields.ImportLogMainGUID.ToString)
 
         cmdBuilder.AddRawSQLText("=")
         cmdBuilder.AddRawSQLText("@GUID")
@@ -183,7 +183,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText("SELECT * FROM ")
         cmdBuilder.AddRawSQLText("ImportLogDetail")
         cmdBuilder.AddRawSQLText(" WHERE ")
-        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.MainID_FK.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.ImportLogMainGUID.ToString)
         cmdBuilder.AddRawSQLText("=")
         cmdBuilder.AddRawSQLText("@GUID")
 
@@ -324,7 +324,7 @@ Public Class ImportLog
             ' Parameters are numbered by column position: @ImportLogValue0, @ImportLogValue1 and
             ' so on, matching the loop below.
             values &= ",@ImportLogValue" & parameterValues.Count
-            If column.ColumnName = ImportLogMain.Fields.ImportDateTime.ToString Then
+            If column.ColumnName = ImportLogMain.Fields.ActivityDate.ToString Then
                 ' The import time is always the current server time, whatever the row holds; every
                 ' value is sent as a string.
                 parameterValues.Add(CStr(Date.Now))
@@ -355,7 +355,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText(" (")
         cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.RecordGUID.ToString)
         cmdBuilder.AddCommaToSQLText()
-        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.MainID_FK.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.ImportLogMainGUID.ToString)
         cmdBuilder.AddCommaToSQLText()
         cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.DetailSequence.ToString)
         cmdBuilder.AddRawSQLText(") SELECT ")
@@ -368,7 +368,7 @@ Public Class ImportLog
         ' gives 4. DoUndo relies on this order. The aggregate SELECT always yields one row, so
         ' ISNULL supplies the 1 when none exist.
         cmdBuilder.AddRawSQLText("ISNULL(MAX(" & ImportLogDetail.Fields.DetailSequence.ToString & ")+1,1) FROM ImportLogDetail WHERE " & _
-                                 ImportLogDetail.Fields.MainID_FK.ToString & "=@MainID")
+                                 ImportLogDetail.Fields.ImportLogMainGUID.ToString & "=@MainID")
 
         Try
             Dim detailCommand As DbCommand = cmdBuilder.BuildDbCommand

@@ -13,7 +13,7 @@ Public Class IntercomGroup
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim baseHelper As New DAOBase.DAOBaseHelper(New Common.Actions.IntercomGroup, "Intercom Hunt Group")
-        baseHelper.PrimarySortField = Common.Schema.IntercomGroup.Fields.GroupName.ToString
+        baseHelper.PrimarySortField = Common.Schema.IntercomGroup.Fields.Intercom_Name.ToString
         baseHelper.SourceSchema = New Common.Schema.IntercomGroup
         baseHelper.Displays.InsertUpdate = "IntercomGroup.InsertUpdate"
         baseHelper.Displays.List = "IntercomGroup.List"
@@ -50,7 +50,7 @@ Public Class IntercomGroup
         command.AddRawSQLText("SELECT GUID FROM IntercomGroup WHERE ")
         command.AddSQLExpression(Common.Schema.IntercomGroup.Fields.SwitchGuid.ToString, "=", switchGuid, DbType.Guid)
         command.AddRawSQLText(" AND ")
-        command.AddSQLExpression(Common.Schema.IntercomGroup.Fields.GroupName.ToString, "=", intName, DbType.String)
+        command.AddSQLExpression(Common.Schema.IntercomGroup.Fields.Intercom_Name.ToString, "=", intName, DbType.String)
 
         Dim result As Object = daoHelper.DB.ExecuteScalar(command.BuildDbCommand(True))
 

@@ -29,7 +29,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper("Intercom Group Member", DAOBaseHelper.Options.None)
-        result.ParentGuidFieldName = Common.Schema.IntercomGroupMember.Fields.Intercom_Group_GUID.ToString
+        result.ParentGuidFieldName = Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID.ToString
         result.SourceSchema = New Common.Schema.IntercomGroupMember
         With result.Actions
             .SelectKey = "IntercomGroupMember.SELECT"
@@ -74,7 +74,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         Dim workingDs As DataSet = DirectCast(modState.HashTable("DataSet"), DataSet)
         ' The conditions are OR'd, so a member matches if its directory line equals any
         ' button's line. With no SetButton rows, no conditions are added.
-        Dim gp1 = New Search.Group(Search.SearchOperator.OrSearchOperator)
+        Dim gp1 = New Search.Group(Search.SearchOperator.[OR])
         For Each row As DataRow In workingDs.Tables("SetButton").Rows
             gp1.AddItemToSearch(New Search.Item(Common.Schema.IntercomGroupMember.Fields.Directory_Line_GUID.ToString, "=", row(Common.Schema.SetButton.Fields.Directory_Line_GUID.ToString), DbType.Guid))
         Next
@@ -106,7 +106,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         ' Listing reads the view rather than the table and sorts by its number column. These
         ' assignments replace the Settings values on this instance, so later calls on the same
         ' object also use the view schema.
-        m_settings.ParentGuidFieldName = Common.Schema.View.IntercomGroupMemberView.Fields.Intercom_Group_GUID.ToString
+        m_settings.ParentGuidFieldName = Common.Schema.View.IntercomGroupMemberView.Fields.IntercomGroupGUID.ToString
         m_settings.SourceSchema = New Common.Schema.View.IntercomGroupMemberView
         m_settings.PrimarySortField = Common.Schema.View.IntercomGroupMemberView.Fields.Number__View.ToString
 
@@ -195,7 +195,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
 
         Dim dirDao As New Common.Schema.DirectoryLine
         Dim drpDownSg As New Search.Group()
-        Dim switchGuidSi As New Search.Item(Common.Schema.IntercomGroup.Fields.Switch_GUID.ToString, "=", switchGUID,
+        Dim switchGuidSi As New Search.Item(Common.Schema.IntercomGroup.Fields.SwitchGUID.ToString, "=", switchGUID,
                                             DbType.Guid, dirDao.TableName)
         drpDownSg.Items.Add(switchGuidSi)
         Return drpDownSg

@@ -10,10 +10,10 @@ Public Class Interface411
   Dim schColMap As New Common.Schema.Interface411_ColumnMapping
 
   Dim fldGuid As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.GUID, False)
-  Dim fld411Guid As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Interface_411_GUID, False)
+  Dim fld411Guid As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Interface411GUID, False)
   Dim fldIndex As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Interface_Index, False)
-  Dim fldTName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.TableName, False)
-  Dim fldFName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.FieldName, False)
+  Dim fldTName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Table_Name, False)
+  Dim fldFName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Field_Name, False)
   Dim fldCName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.ColumnName, False)
 #End Region
 
@@ -109,7 +109,7 @@ Public Class Interface411
     Do_Interface(msGenerateInterface)
     help411.Create411Interface_Execute(msGenerateInterface)
     processManager.MessagePrefix = String.Empty
-    processManager.UpdateMessage("Completed processing template, " & helpList411.TemplateName, DTO.Table.ServiceManagerLogging.NotificationLevel.NotSpecified)
+    processManager.UpdateMessage("Completed processing template, " & helpList411.TemplateName, DTO.Table.ServiceManagerLogging.NotificationLevel.None)
   End Sub
   ''' <summary>
   ''' Given a DataTable containing Column Map data for this 411 interface template, 
@@ -153,7 +153,7 @@ Public Class Interface411
 
   Private Function GetTemplate411_SiteAssoc_GUID(Interface411GUID As Guid) As DataTable
     Dim schemaSiteAssoc As New Schema.Interface411SiteAssoc
-    Dim fldInterface411Guid As String = schemaSiteAssoc.Fn(Schema.Interface411SiteAssoc.Fields.INTERFACE_411_GUID, False)
+    Dim fldInterface411Guid As String = schemaSiteAssoc.Fn(Schema.Interface411SiteAssoc.Fields.Interface411GUID, False)
     Dim cs As New Utilities.Search.Item(fldInterface411Guid, "=", Interface411GUID, DbType.Guid, "")
     Return DoSelectWithoutDisplay(schemaSiteAssoc.TableName, cs, True, Nothing, 0, "*", Nothing, False)
   End Function
@@ -238,7 +238,7 @@ Public Class Interface411
     Dim hsSiteGUID As New HashSet(Of Guid)
 
     For Each rowSiteAssoc As DataRow In dt411SiteAssoc.Rows
-      guidSite = Utilities.GuidHelper.ObjectToGuid(rowSiteAssoc(schSiteAssoc.Fn(Schema.Interface411SiteAssoc.Fields.GUID_SITE_GUID, False)))
+      guidSite = Utilities.GuidHelper.ObjectToGuid(rowSiteAssoc(schSiteAssoc.Fn(Schema.Interface411SiteAssoc.Fields.SiteGUID, False)))
       hsSiteGUID.Add(guidSite)
     Next
 

@@ -132,7 +132,7 @@ Public Class Interface411ColumnMapping
         sch_Nena_Index = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Nena_Index)
         sch_Table_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Table_Name)
         sch_Field_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Field_Name)
-        sch_Cust_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Cust_Name)
+        sch_Cust_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Custom_Name)
 
         newRowGuid = Guid.NewGuid
 
@@ -195,7 +195,7 @@ Public Class Interface411ColumnMapping
         sch_Nena_Index = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Nena_Index)
         sch_Table_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Table_Name)
         sch_Field_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Field_Name)
-        sch_Cust_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Cust_Name)
+        sch_Cust_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Custom_Name)
 
         Dim dsUpdate As DataSet = p_modelState.HashTable("DataSet")
         Dim dRow As DataRow

@@ -116,7 +116,7 @@ Public Class LandRadio : Inherits DAOBase
                     ({29} IS NULL)) AS {30} ON {31} = {32}
         WHERE {33} = '{34}'",
                 s.LandRad.Fn(Schema.LandRadio.Fields.VendorName, True),
-                s.Building.Fn(Schema.Building.Fields.Name, True),
+                s.Building.Fn(Schema.Building.Fields.Building_Name, True),
                 s.LandRad.Fn(Schema.LandRadio.Fields.ACF, True),
                 s.LandRad.Fn(Schema.LandRadio.Fields.Latitude, True),
                 s.LandRad.Fn(Schema.LandRadio.Fields.Longitude, True),

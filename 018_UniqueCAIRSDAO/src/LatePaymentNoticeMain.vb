@@ -14,7 +14,7 @@ Public Class LatePaymentNoticeMain
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim daos As New DAOBaseHelper(New Actions.LatePaymentNoticeMain, "Late Payment Notice Templates")
-        daos.PrimarySortField = Common.Schema.LatePaymentNoticeMain.Fields.LatePaymentNoticeMainName.ToString
+        daos.PrimarySortField = Common.Schema.LatePaymentNoticeMain.Fields.Notice_Name.ToString
         daos.SourceSchema = New Common.Schema.LatePaymentNoticeMain
         daos.Displays.InsertUpdate = "LatePaymentNoticeMain.List"
         daos.Displays.List = "LatePaymentNoticeMain.List"

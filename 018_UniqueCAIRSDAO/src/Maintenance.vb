@@ -249,7 +249,7 @@ Public Class Maintenance
     End Sub
 
     Private Sub Do_GetServiceManagerRecordByName(p_modelState As ModelState)
-        Dim subName As String = p_modelState.HashTable(ServiceManagerConfiguration.Fields.ServiceName.ToString).ToString
+        Dim subName As String = p_modelState.HashTable(Schema.ServiceManagerConfiguration.Fields.ServiceName.ToString).ToString
         p_modelState.HashTable("CustomDTOValue") = Common.Helpers.DAOCore.CESServiceManager.StandardActions.LoadServiceByName(subName)
     End Sub
 
@@ -301,11 +301,11 @@ Public Class Maintenance
             'if none have the same guid then we need to: (b) add the new Security Monitor userGuid record
             Dim newRow As DataRow = dtSecurityMonitor.NewRow
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.SecurityMonitor_GUID)) = securityMonitorGUID
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.ClientComputerName)) = clientComputerName
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.FirstName)) = m_UserPrivs.CoreUser.FirstName
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Computer_Name)) = clientComputerName
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.First_Name)) = m_UserPrivs.CoreUser.FirstName
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Latest_Heartbeat_TimeStamp)) = currentTimeStamp
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.ClientIpAddress)) = clientComputerIp
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.LastName)) = m_UserPrivs.CoreUser.LastName
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.IP_Address)) = clientComputerIp
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Last_Name)) = m_UserPrivs.CoreUser.LastName
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.First_Heartbeat_TimeStamp)) = currentTimeStamp
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.User_Guid)) = userGuid
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.NamespaceId)) = "cairs"
@@ -339,7 +339,7 @@ Public Class Maintenance
             Exit Sub
         End If
 
-        Dim schRecordLocking As New RecordLocking
+        Dim schRecordLocking As New Schema.RecordLocking
         Using dbHelper As New DAOHelper()
 
             Dim dbConn As DbConnection = dbHelper.DB.CreateConnection()
@@ -412,11 +412,11 @@ Public Class Maintenance
         sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.AccountName, True))
 
         sqlBuilder.AddRawSQLText(" FROM ")
-        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID), schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.OrganizationGUID)))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID), schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.OrgGUID)))
 
         If Not m_UserPrivs.SupervisingManagerGUID Is Nothing AndAlso m_UserPrivs.SupervisingManagerGUID = Guid.Empty Then
             sqlBuilder.AddRawSQLText(" WHERE ")
-            sqlBuilder.AddSQLExpression(schAccount.Fn(View.BaseAccountConsolidation.Fields.TCO_GUID, True), "=", tcoGuid, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schAccount.Fn(View.BaseAccountConsolidation.Fields.TCOGuid, True), "=", tcoGuid, DbType.Guid)
         Else
             Dim orgGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
             If m_UserPrivs.IsLimitedByOrg Then
@@ -618,8 +618,8 @@ Public Class Maintenance
 
     Private Sub DoListBySelection_GetLevels(ByVal p_modelState As ModelState, ByVal dbHelper As DAOHelper)
         Dim dbCmd As DbCommand
-        Dim schOrgLevel As New OrgLevel
-        Dim lvlLevel As String = schOrgLevel.Fn(OrgLevel.Fields.Level)
+        Dim schOrgLevel As New Schema.OrgLevel
+        Dim lvlLevel As String = schOrgLevel.Fn(Schema.OrgLevel.Fields.Level)
         Dim levelSqlCommandBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         levelSqlCommandBuilder.AddRawSQLText("SELECT * ")
         levelSqlCommandBuilder.AddRawSQLText(" FROM ")
@@ -760,8 +760,8 @@ Public Class Maintenance
 
     Private Sub Do_VisibleSitesList(ByVal p_modelState As Utilities.ModelState)
 
-        Dim schSite As Site
-        schSite = New Site
+        Dim schSite As Schema.Site
+        schSite = New Schema.Site
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
         Dim dataAdapter As DbDataAdapter
@@ -776,10 +776,10 @@ Public Class Maintenance
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(schSite.TableName)
         builder.AddRawSQLText(" WHERE ")
-        Dim siteInActiveFieldName As String = schSite.Fn(Site.Fields.Site_InActive)
+        Dim siteInActiveFieldName As String = schSite.Fn(Schema.Site.Fields.Site_InActive)
         builder.AddSQLExpression(siteInActiveFieldName, "=", False, DbType.Boolean)
         builder.AddRawSQLText(" ORDER BY ")
-        builder.AddRawSQLText(schSite.Fn(Site.Fields.Name))
+        builder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site))
 
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
@@ -789,8 +789,8 @@ Public Class Maintenance
 
     Private Sub Do_SiteByPrivs(ByVal p_modelState As Utilities.ModelState)
 
-        Dim schSite As Site
-        schSite = New Site
+        Dim schSite As Schema.Site
+        schSite = New Schema.Site
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
         Dim dataAdapter As DbDataAdapter
@@ -801,15 +801,15 @@ Public Class Maintenance
 
         Dim appliedSiteFilter As Boolean = m_UserPrivs.TCOGUID.HasValue AndAlso (m_UserPrivs.TCOGUID.Value <> Guid.Empty)
 
-        Dim isInActiveFieldName As String = schSite.Fn(Site.Fields.Site_InActive)
+        Dim isInActiveFieldName As String = schSite.Fn(Schema.Site.Fields.Site_InActive)
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schSite.Fn(Site.Fields.GUID))
+        builder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.GUID))
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("ValueKEY")
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schSite.Fn(Site.Fields.Name))
+        builder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site))
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("DataVALUE")
         builder.AddRawSQLText(" FROM ")
@@ -818,12 +818,12 @@ Public Class Maintenance
         builder.AddSQLExpression(isInActiveFieldName, "=", False, DbType.Boolean)
 
         If Not appliedSiteFilter AndAlso m_UserPrivs.IsLimitedBySite Then
-            Dim searchGroup As Utilities.Search.Group = m_UserPrivs.LimitBySiteAddSearch(schSite.TableName, schSite.Fn(Site.Fields.GUID), False)
+            Dim searchGroup As Utilities.Search.Group = m_UserPrivs.LimitBySiteAddSearch(schSite.TableName, schSite.Fn(Schema.Site.Fields.GUID), False)
             builder.AddWhereClauseFromSearchGroup(searchGroup, Utilities.Search.Keyword.And)
         End If
 
         builder.AddRawSQLText(" ORDER BY ")
-        builder.AddRawSQLText(schSite.Fn(Site.Fields.Name))
+        builder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site))
 
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
@@ -833,10 +833,10 @@ Public Class Maintenance
 
     Private Sub Do_VisibleBuildingsList(ByVal p_modelState As Utilities.ModelState)
 
-        Dim schBuilding As Building
-        Dim schBuildingType As BuildingType
-        schBuilding = New Building
-        schBuildingType = New BuildingType
+        Dim schBuilding As Schema.Building
+        Dim schBuildingType As Schema.BuildingType
+        schBuilding = New Schema.Building
+        schBuildingType = New Schema.BuildingType
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
         Dim dataAdapter As DbDataAdapter
@@ -847,14 +847,14 @@ Public Class Maintenance
 
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
-        builder.AddRawSQLText("SELECT " & schBuilding.TableName & ".*, " & schBuildingType.Fn(BuildingType.Fields.Name, True))
+        builder.AddRawSQLText("SELECT " & schBuilding.TableName & ".*, " & schBuildingType.Fn(Schema.BuildingType.Fields.Name, True))
         builder.AddRawSQLText(" FROM " & schBuilding.TableName & " JOIN ")
-        builder.AddRawSQLText(schBuildingType.TableName & " ON " & schBuilding.SQLJoin(Building.Fields.BuildingType_GUID, "=", schBuildingType.Fn(BuildingType.Fields.GUID, True)))
+        builder.AddRawSQLText(schBuildingType.TableName & " ON " & schBuilding.SQLJoin(Schema.Building.Fields.BuildingTypeGUID, "=", schBuildingType.Fn(Schema.BuildingType.Fields.GUID, True)))
         builder.AddRawSQLText(" WHERE ")
-        Dim typeInActiveFieldName As String = schBuildingType.Fn(BuildingType.Fields.Type_InActive)
+        Dim typeInActiveFieldName As String = schBuildingType.Fn(Schema.BuildingType.Fields.Type_InActive)
         builder.AddSQLExpression(typeInActiveFieldName, "=", False, DbType.Boolean)
         builder.AddRawSQLText(" ORDER BY ")
-        builder.AddRawSQLText(schBuilding.Fn(Building.Fields.Name))
+        builder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building_Name))
 
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
@@ -883,7 +883,7 @@ Public Class Maintenance
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("ValueKEY")
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.BuildingName))
+        builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.Building_Name))
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("DataVALUE")
         builder.AddRawSQLText(" FROM ")
@@ -892,7 +892,7 @@ Public Class Maintenance
         Dim sqlSiteGUID As String = schBuildingSiteView.Fn(View.BuildingSiteView.Fields.BuildingSiteGUID)
         builder.AddSQLExpression(sqlSiteGUID, "=", siteGUID, DbType.Guid)
         builder.AddRawSQLText(" ORDER BY ")
-        builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.BuildingName))
+        builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.Building_Name))
 
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
@@ -908,8 +908,8 @@ Public Class Maintenance
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
         Dim dataAdapter As DbDataAdapter
-        Dim schBuilding As Building
-        schBuilding = New Building
+        Dim schBuilding As Schema.Building
+        schBuilding = New Schema.Building
         Dim dbConn As DbConnection = dbHelper.DB.CreateConnection()
         Dim builder As DAOHelper.DAOCommandBuilder
         builder = New DAOHelper.DAOCommandBuilder(dbHelper)
@@ -918,12 +918,12 @@ Public Class Maintenance
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schBuilding.Fn(Building.Fields.Directory_Name))
+        builder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Directory_Name))
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(schBuilding.TableName)
         builder.AddRawSQLText(" WHERE ")
         Dim sel As DbCommand
-        Dim buildingGuidFieldName As String = schBuilding.Fn(Building.Fields.GUID)
+        Dim buildingGuidFieldName As String = schBuilding.Fn(Schema.Building.Fields.GUID)
         builder.AddSQLExpression(buildingGuidFieldName, "=", buildingGUID, DbType.Guid)
         sel = builder.BuildDbCommand(True)
         Dim DirName As String
@@ -933,8 +933,8 @@ Public Class Maintenance
     End Sub
 
     Private Sub Do_BldgListAndSite(ByVal p_modelState As Utilities.ModelState)
-        Dim schSite As New Site
-        Dim schBuilding As New Building
+        Dim schSite As New Schema.Site
+        Dim schBuilding As New Schema.Building
         Dim ds As New DataSet
         p_modelState.HashTable.Add("DataSet", ds)
         ds.Tables.Add(AddTableToModelState(schSite.TableName))
@@ -958,7 +958,7 @@ Public Class Maintenance
         builder.AddFromClause()
         builder.AddRawSQLText(schView.ViewName)
         builder.AddRawSQLText(" ORDER BY ")
-        builder.AddRawSQLText(schView.Fn(View.BuildingSiteView.Fields.BuildingName))
+        builder.AddRawSQLText(schView.Fn(View.BuildingSiteView.Fields.Building_Name))
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
         dataAdapter.Fill(dt)
@@ -973,8 +973,8 @@ Public Class Maintenance
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
         Dim dataAdapter As DbDataAdapter
-        Dim schSite As Site
-        schSite = New Site
+        Dim schSite As Schema.Site
+        schSite = New Schema.Site
         Dim dbConn As DbConnection = dbHelper.DB.CreateConnection()
         Dim builder As DAOHelper.DAOCommandBuilder
         builder = New DAOHelper.DAOCommandBuilder(dbHelper)
@@ -998,8 +998,8 @@ Public Class Maintenance
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
         Dim dataAdapter As DbDataAdapter
-        Dim schSite As Site
-        schSite = New Site
+        Dim schSite As Schema.Site
+        schSite = New Schema.Site
         Dim dbConn As DbConnection = dbHelper.DB.CreateConnection()
         Dim builder As DAOHelper.DAOCommandBuilder
         builder = New DAOHelper.DAOCommandBuilder(dbHelper)
@@ -1102,12 +1102,12 @@ Public Class Maintenance
             sqlBuilder.AddRawSQLText(" AS ")
             sqlBuilder.AddRawSQLText("DataVALUE")
             sqlBuilder.AddCommaToSQLText()
-            sqlBuilder.AddRawSQLText(schSitePath.Fn(View.SitePath.Fields.SitePath, True))
+            sqlBuilder.AddRawSQLText(schSitePath.Fn(View.SitePath.Fields.Site_Path, True))
             sqlBuilder.AddRawSQLText(" AS PATH ")
         Else
             'DEFAULT: Use the Site Name + Path family tree branch as the "DataVALUE".
             sqlBuilder.AddRawSQLText(" + ' ~~~ ' + ")
-            sqlBuilder.AddRawSQLText(schSitePath.Fn(View.SitePath.Fields.SitePath, True))
+            sqlBuilder.AddRawSQLText(schSitePath.Fn(View.SitePath.Fields.Site_Path, True))
             sqlBuilder.AddRawSQLText(" AS ")
             sqlBuilder.AddRawSQLText("DataVALUE")
         End If
@@ -1123,7 +1123,7 @@ Public Class Maintenance
             'Step 1: Auto Join Sites to SwitchSiteAssoc table.
             If isSwitchRelated Then
                 switchGuid = CType(p_modelState.HashTable("SwitchGUID"), Guid)
-                sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "SwitchSiteAssoc", SwitchSiteAssociation.Fields.Site_GUID.ToString))
+                sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "SwitchSiteAssoc", SwitchSiteAssociation.Fields.SiteGUID.ToString))
             End If
 
             If isDialPlanRelated Then
@@ -1133,12 +1133,12 @@ Public Class Maintenance
                     Dim tempINNERjoin As String
                     ' Need to remove the site path view name from the 2nd INNER JOIN statement, because there can't be more than
                     ' one base table or view in the same statement.
-                    tempINNERjoin = ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.Site_GUID.ToString)
+                    tempINNERjoin = ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.SiteGUID.ToString)
                     tempINNERjoin = Mid(tempINNERjoin, schSitePath.ViewName.Length + 1)
                     sqlBuilder.AddRawSQLText(tempINNERjoin)
                 Else
                     dialPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
-                    sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.Site_GUID.ToString))
+                    sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.SiteGUID.ToString))
                 End If
             End If
         Else
@@ -1152,13 +1152,13 @@ Public Class Maintenance
             If isSwitchRelated Then
                 Dim schSwitchSiteAssoc As New SwitchSiteAssociation
                 Dim dsSearchSwitch As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-                dsSearchSwitch.AddItemToSearch(New Utilities.Search.Item(schSwitchSiteAssoc.Fn(SwitchSiteAssociation.Fields.Switch_GUID), "=", switchGuid, DbType.Guid))
+                dsSearchSwitch.AddItemToSearch(New Utilities.Search.Item(schSwitchSiteAssoc.Fn(SwitchSiteAssociation.Fields.SwitchGUID), "=", switchGuid, DbType.Guid))
                 dsSearch.AddGroupToSearch(dsSearchSwitch)
             End If
             If isDialPlanRelated Then
                 Dim schDialPlanAssoc As New NumberPlanSiteAssociation
                 Dim dsSearchNumberPlan As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-                dsSearchNumberPlan.AddItemToSearch(New Utilities.Search.Item(schDialPlanAssoc.Fn(NumberPlanSiteAssociation.Fields.NPSA_NumberPlanGUID), "=", dialPlanGuid, DbType.Guid))
+                dsSearchNumberPlan.AddItemToSearch(New Utilities.Search.Item(schDialPlanAssoc.Fn(NumberPlanSiteAssociation.Fields.NumberPlanGUID), "=", dialPlanGuid, DbType.Guid))
                 dsSearch.AddGroupToSearch(dsSearchNumberPlan)
             End If
             Dim applySiteLimit As Boolean = True
@@ -1185,17 +1185,17 @@ Public Class Maintenance
 
     Private Sub DoSiteTree_LoadLevelDropdownIntoSiteDataset(dbHelper As DAOHelper, dsAllowedSites As DataSet)
         Dim levelSql As DAOHelper.DAOCommandBuilder
-        Dim schSiteLevel As New SiteLevel
-        levelSql = DropDowns.BuildGenericDropdownSelectSql(dbHelper, schSiteLevel.Fn(SiteLevel.Fields.Level), {schSiteLevel.Fn(SiteLevel.Fields.Name)}, schSiteLevel.TableName, True)
+        Dim schSiteLevel As New Schema.SiteLevel
+        levelSql = DropDowns.BuildGenericDropdownSelectSql(dbHelper, schSiteLevel.Fn(Schema.SiteLevel.Fields.Level), {schSiteLevel.Fn(Schema.SiteLevel.Fields.Level_Name)}, schSiteLevel.TableName, True)
         levelSql.AddRawSQLText(" ORDER BY ")
-        levelSql.AddRawSQLText(schSiteLevel.Fn(SiteLevel.Fields.Level))
+        levelSql.AddRawSQLText(schSiteLevel.Fn(Schema.SiteLevel.Fields.Level))
 
-        Dim schSite As New Site
-        dbHelper.FillDataset(dsAllowedSites, levelSql.BuildDbCommand(True), DropDowns.DropDownTableName(schSite.Fn(Site.Fields.Level)), True)
+        Dim schSite As New Schema.Site
+        dbHelper.FillDataset(dsAllowedSites, levelSql.BuildDbCommand(True), DropDowns.DropDownTableName(schSite.Fn(Schema.Site.Fields.Site_Level)), True)
     End Sub
 
     Private Sub DoSiteTree_SplitSitesIntoTreeTables(dsAllowedSites As DataSet)
-        Dim schSite As New Site
+        Dim schSite As New Schema.Site
         Dim dtAllowedSites As DataTable = dsAllowedSites.Tables(schSite.TableName)
         dtAllowedSites.Columns.Add("Selected", GetType(Boolean))
         Dim dtRootSites As DataTable = dtAllowedSites.Clone
@@ -1203,10 +1203,10 @@ Public Class Maintenance
         Dim dtNonRootSites As DataTable = dtAllowedSites.Clone
         dtNonRootSites.TableName = "NonRootSites"
 
-        Dim parentGUIDColIndex As Integer = dtAllowedSites.Columns(schSite.Fn(Site.Fields.GUID_ParentGUID)).Ordinal
+        Dim parentGUIDColIndex As Integer = dtAllowedSites.Columns(schSite.Fn(Schema.Site.Fields.ParentGUID)).Ordinal
         Dim parentGuid As Guid
         Dim brokenGuid As Integer = dtAllowedSites.Columns("Selected").Ordinal
-        Dim guidColIndex As Integer = dtAllowedSites.Columns(schSite.Fn(Site.Fields.GUID)).Ordinal
+        Dim guidColIndex As Integer = dtAllowedSites.Columns(schSite.Fn(Schema.Site.Fields.GUID)).Ordinal
         Dim siteGuid As Guid
         Dim listOfParentGUIDs As New List(Of Guid)
         For Each dr As DataRow In dtAllowedSites.Rows
@@ -1238,8 +1238,8 @@ Public Class Maintenance
         Dim dtTopLevel As DataTable = dsSites.Tables("RootSites")
         Dim dtChildLevel As DataTable = dsSites.Tables("NonRootSites")
 
-        Dim primaryColIndex As Integer = dtTopLevel.Columns(Site.Fields.GUID.ToString).Ordinal
-        Dim foreignColIndex As Integer = dtTopLevel.Columns(Site.Fields.GUID_ParentGUID.ToString).Ordinal
+        Dim primaryColIndex As Integer = dtTopLevel.Columns(Schema.Site.Fields.GUID.ToString).Ordinal
+        Dim foreignColIndex As Integer = dtTopLevel.Columns(Schema.Site.Fields.ParentGUID.ToString).Ordinal
         dsSites.Relations.Add("PrimaryAssociation", dtTopLevel.Columns(primaryColIndex), dtChildLevel.Columns(foreignColIndex), False)
         dsSites.Relations.Add("SecondaryAssociation", dtChildLevel.Columns(primaryColIndex), dtChildLevel.Columns(foreignColIndex), False)
     End Sub
@@ -1312,36 +1312,36 @@ Public Class Maintenance
     Private Sub DoSwitchList_LoadRelatedSites(dbHelper As DAOHelper, dsAllowedSwitches As DataSet, p_modelState As ModelState)
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         Dim schView As New View.SwitchListBySite
-        Dim schSite As New Site
+        Dim schSite As New Schema.Site
 
         sqlBuilder.AddRawSQLText("SELECT ")
-        sqlBuilder.AddRawSQLText(schView.Fn(View.SwitchList.Fields.Switch_GUID, True))
+        sqlBuilder.AddRawSQLText(schView.Fn(View.SwitchList.Fields.GUID, True))
         sqlBuilder.AddRawSQLText(" AS ")
-        sqlBuilder.AddRawSQLText(schView.Fn(View.SwitchList.Fields.Switch_GUID))
+        sqlBuilder.AddRawSQLText(schView.Fn(View.SwitchList.Fields.GUID))
         sqlBuilder.AddRawSQLText(",")
-        sqlBuilder.AddRawSQLText(schSite.Fn(Site.Fields.Name, True))
+        sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site, True))
         sqlBuilder.AddRawSQLText(" AS ")
-        sqlBuilder.AddRawSQLText(schSite.Fn(Site.Fields.Name))
+        sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site))
         sqlBuilder.AddRawSQLText(",")
-        sqlBuilder.AddRawSQLText(schSite.Fn(Site.Fields.Level, True))
+        sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site_Level, True))
         sqlBuilder.AddRawSQLText(" AS ")
-        sqlBuilder.AddRawSQLText(schSite.Fn(Site.Fields.Level))
+        sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site_Level))
         sqlBuilder.AddRawSQLText(",")
-        sqlBuilder.AddRawSQLText(schSite.Fn(Site.Fields.Site_Code, True))
+        sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site_Code, True))
         sqlBuilder.AddRawSQLText(" AS ")
-        sqlBuilder.AddRawSQLText(schSite.Fn(Site.Fields.Site_Code))
+        sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site_Code))
         sqlBuilder.AddRawSQLText(" FROM ")
-        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schView.ViewName, schView.FnAdditional(View.ViewSiteAssociation.AdditionalFields.switch_site_assoc_Site_GUID), schSite.TableName, schSite.Fn(Site.Fields.GUID)))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schView.ViewName, schView.FnAdditional(View.ViewSiteAssociation.AdditionalFields.SiteGUID), schSite.TableName, schSite.Fn(Schema.Site.Fields.GUID)))
 
         If Not m_UserPrivs.IsSystemAdministrator Then
             Dim switchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
 
             'Limit by Switch
-            Dim searchGroupProfileSwitch As Utilities.Search.Group = ReturnRecordsAccessibleByPermissions_CreateSearchGroup(m_UserPrivs, New ProfileSwitchAssociation(), schView.Fn(View.SwitchList.Fields.Switch_GUID, True), True)
+            Dim searchGroupProfileSwitch As Utilities.Search.Group = ReturnRecordsAccessibleByPermissions_CreateSearchGroup(m_UserPrivs, New ProfileSwitchAssociation(), schView.Fn(View.SwitchList.Fields.GUID, True), True)
             switchGroup.AddGroupToSearch(searchGroupProfileSwitch)
 
             If m_UserPrivs.IsLimitedBySite Then
-                Dim searchGroupSite As Utilities.Search.Group = ReturnRecordsAccessibleBySite_CreateSearchGroup(m_UserPrivs, schView.FnAdditional(View.ViewSiteAssociation.AdditionalFields.switch_site_assoc_Site_GUID, True))
+                Dim searchGroupSite As Utilities.Search.Group = ReturnRecordsAccessibleBySite_CreateSearchGroup(m_UserPrivs, schView.FnAdditional(View.ViewSiteAssociation.AdditionalFields.SiteGUID, True))
                 switchGroup.AddGroupToSearch(searchGroupSite)
             End If
 
@@ -1373,7 +1373,7 @@ Public Class Maintenance
         'Create the Auto Join Statements.
         If isDialPlanRelated Then
             dialPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
-            sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSwitchListByDialPlan.ViewName, schSwitchListByDialPlan.Fn(View.SwitchList.Fields.Switch_GUID), "NumberPlanSwitchAssociation", NumberPlanSwitchAssociation.Fields.Switch_GUID.ToString))
+            sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSwitchListByDialPlan.ViewName, schSwitchListByDialPlan.Fn(View.SwitchList.Fields.SwitchGUID), "NumberPlanSwitchAssociation", NumberPlanSwitchAssociation.Fields.SwitchGUID.ToString))
         Else
             sqlBuilder.AddRawSQLText(schSwitchListByDialPlan.ViewName)
         End If
@@ -1381,11 +1381,11 @@ Public Class Maintenance
         'WHERE clause for the Limiting of the SQL statement...
         Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         If Not m_UserPrivs.IsSystemAdministrator Then
-            Dim searchGroupProfileSwitch As Utilities.Search.Group = ReturnRecordsAccessibleByPermissions_CreateSearchGroup(m_UserPrivs, New ProfileSwitchAssociation(), schSwitchListByDialPlan.Fn(View.SwitchList.Fields.Switch_GUID), True)
+            Dim searchGroupProfileSwitch As Utilities.Search.Group = ReturnRecordsAccessibleByPermissions_CreateSearchGroup(m_UserPrivs, New ProfileSwitchAssociation(), schSwitchListByDialPlan.Fn(View.SwitchList.Fields.GUID), True)
             searchGroup.AddGroupToSearch(searchGroupProfileSwitch)
 
             If m_UserPrivs.IsLimitedBySite Then
-                Dim searchGroupSite As Utilities.Search.Group = ReturnRecordsAccessibleBySite_CreateSearchGroup(m_UserPrivs, schSwitchListByDialPlan.FnAdditional(View.ViewSiteAssociation.AdditionalFields.switch_site_assoc_Site_GUID, True))
+                Dim searchGroupSite As Utilities.Search.Group = ReturnRecordsAccessibleBySite_CreateSearchGroup(m_UserPrivs, schSwitchListByDialPlan.FnAdditional(View.ViewSiteAssociation.AdditionalFields.SiteGUID, True))
                 searchGroup.AddGroupToSearch(searchGroupSite)
             End If
         End If
@@ -1393,7 +1393,7 @@ Public Class Maintenance
         If isDialPlanRelated Then
             Dim schDialPlanAssoc As New Common.Schema.NumberPlanSwitchAssociation
             Dim dsSearchDialPlanAssoc As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-            dsSearchDialPlanAssoc.AddItemToSearch(New Utilities.Search.Item(schDialPlanAssoc.Fn(NumberPlanSwitchAssociation.Fields.NPSA_NumberPlanGUID), "=", dialPlanGuid, DbType.Guid))
+            dsSearchDialPlanAssoc.AddItemToSearch(New Utilities.Search.Item(schDialPlanAssoc.Fn(NumberPlanSwitchAssociation.Fields.NumberPlanGUID), "=", dialPlanGuid, DbType.Guid))
             searchGroup.AddGroupToSearch(dsSearchDialPlanAssoc)
         End If
         If searchGroup.Groups.Count > 0 OrElse searchGroup.Items.Count > 0 Then
@@ -1414,14 +1414,14 @@ Public Class Maintenance
     End Function
 
     Private Sub DoSwitchList_LoadSwitchDataset_BuildFieldList(sqlBuilder As DAOHelper.DAOCommandBuilder, schSwitch As View.SwitchListBySite)
-        sqlBuilder.AddRawSQLText(schSwitch.Fn(View.SwitchList.Fields.Switch_GUID, True))
+        sqlBuilder.AddRawSQLText(schSwitch.Fn(View.SwitchList.Fields.GUID, True))
         sqlBuilder.AddRawSQLText(",")
-        sqlBuilder.AddRawSQLText(schSwitch.Fn(View.SwitchList.Fields.Name, True))
+        sqlBuilder.AddRawSQLText(schSwitch.Fn(View.SwitchList.Fields.Switch_Name, True))
     End Sub
 
     Private Sub DoSwitchList_RelateSwitchToSites(ByVal dsAllowedSwitches As DataSet)
         Dim schSwitchListBySite As New View.SwitchListBySite
-        Dim schSite As New Site
+        Dim schSite As New Schema.Site
         Dim dtSwitch As DataTable = dsAllowedSwitches.Tables(schSwitchListBySite.ViewName)
         Dim dtSite As DataTable = dsAllowedSwitches.Tables(schSite.TableName)
         dsAllowedSwitches.Relations.Add("Site", dtSwitch.Columns("GUID"), dtSite.Columns("GUID"), False)
@@ -1456,16 +1456,16 @@ Public Class Maintenance
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schSwitchList.Fn(View.SwitchList.Fields.Switch_GUID))
+        builder.AddRawSQLText(schSwitchList.Fn(View.SwitchList.Fields.GUID))
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("ValueKEY")
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schSwitchList.Fn(View.SwitchList.Fields.Name))
+        builder.AddRawSQLText(schSwitchList.Fn(View.SwitchList.Fields.Switch_Name))
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("DataVALUE")
         builder.AddRawSQLText(" FROM " & schSwitchList.ViewName)
         builder.AddRawSQLText(" WHERE ")
-        schField = schSwitchList.FnAdditional(View.ViewSiteAssociation.AdditionalFields.switch_site_assoc_Site_GUID)
+        schField = schSwitchList.FnAdditional(View.ViewSiteAssociation.AdditionalFields.SiteGUID)
         builder.AddSQLExpression(schField, "=", siteGUID, DbType.Guid)
 
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
@@ -1583,16 +1583,16 @@ Public Class Maintenance
         DoReleasePushEventListener(p_modelState)
     End Sub
     Private Sub Do_CleanupOldLockingRecordsByUserAndMacAddress()
-        Dim schRecordLocking As RecordLocking = New RecordLocking
+        Dim schRecordLocking As Schema.RecordLocking = New RecordLocking
         Dim userGuid As Guid = m_UserPrivs.UserGUID
         Dim macAddress As String = Numbers.MacAddresses
         Dim dbHelper As New DAOHelper
         Dim daoHelperCommandBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         daoHelperCommandBuilder.AddRawSQLText("DELETE FROM " & schRecordLocking.TableName)
         daoHelperCommandBuilder.AddRawSQLText(" WHERE ")
-        daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(RecordLocking.Fields.Used_by_UserGUID), "=", userGuid, DbType.Guid)
+        daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(Schema.RecordLocking.Fields.Used_by_UserGUID), "=", userGuid, DbType.Guid)
         daoHelperCommandBuilder.AddRawSQLText(" AND ")
-        daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(RecordLocking.Fields.Used_by_MACAddress), "=", macAddress, DbType.String)
+        daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(Schema.RecordLocking.Fields.MAC_Address), "=", macAddress, DbType.String)
         Dim dbCmd As DbCommand = daoHelperCommandBuilder.BuildDbCommand(True)
         dbCmd.Connection = dbHelper.DB.CreateConnection
         dbCmd.Connection.Open()
@@ -1753,7 +1753,7 @@ Public Class Maintenance
         Dim daoCmd As New DAOHelper.DAOCommandBuilder(helper)
 
         daoCmd.AddRawSQLText("SELECT * FROM " & schSysSettings.TableName & " WHERE ")
-        daoCmd.AddSQLExpression(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Category), "=", sysSettingCategory, DbType.String)
+        daoCmd.AddSQLExpression(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Category), "=", sysSettingCategory, DbType.String)
 
         dsSettings = helper.DB.ExecuteDataSet(daoCmd.BuildDbCommand(True))
         modState.HashTable.Add("ReturnValue", dsSettings)
@@ -1763,10 +1763,10 @@ Public Class Maintenance
     Private Sub Do_SystemSettingSelect(ByVal p_modelState As Utilities.ModelState)
         Dim schSysSettings As New Common.Schema.SystemSettings
         Dim selectedSettingName As String = CStr(p_modelState.HashTable(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)))
-        Dim selectedCategorey As String = CStr(p_modelState.HashTable(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Category)))
+        Dim selectedCategorey As String = CStr(p_modelState.HashTable(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Category)))
         Dim ps As New DisplayBuilderHelper
         Dim settingName As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)
-        Dim categoryName As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Category)
+        Dim categoryName As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Category)
 
         Dim groupSearchPreSettings As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         If selectedSettingName <> String.Empty Then
@@ -1806,10 +1806,10 @@ Public Class Maintenance
         dbHelper = New DAOHelper
         Dim builder As DAOHelper.DAOCommandBuilder
         builder = New DAOHelper.DAOCommandBuilder(dbHelper)
-        builder.AddRawSQLText("SELECT " & UCE_ExchangeRate.Fields.DateCreated.ToString) 'Date Created
-        builder.AddRawSQLText(", MAX(" & UCE_ExchangeRate.Fields.MadeLive.ToString & ") AS " & UCE_ExchangeRate.Fields.MadeLive.ToString) 'Date Made Live
+        builder.AddRawSQLText("SELECT " & Schema.UCE_ExchangeRate.Fields.DateCreated.ToString) 'Date Created
+        builder.AddRawSQLText(", MAX(" & Schema.UCE_ExchangeRate.Fields.MadeLive.ToString & ") AS " & Schema.UCE_ExchangeRate.Fields.MadeLive.ToString) 'Date Made Live
         builder.AddRawSQLText(" FROM UCE_ExchangeRate")
-        builder.AddRawSQLText(" GROUP BY " & UCE_ExchangeRate.Fields.DateCreated.ToString)
+        builder.AddRawSQLText(" GROUP BY " & Schema.UCE_ExchangeRate.Fields.DateCreated.ToString)
 
         Dim ds As DataSet
         Dim strMessage As String = ""
@@ -1818,7 +1818,7 @@ Public Class Maintenance
 
             If ds.Tables(0).Rows.Count > 0 Then
                 Dim columnIndex As Integer
-                columnIndex = ds.Tables(0).Columns(UCE_ExchangeRate.Fields.MadeLive.ToString).Ordinal
+                columnIndex = ds.Tables(0).Columns(Schema.UCE_ExchangeRate.Fields.MadeLive.ToString).Ordinal
 
                 For Each Row As DataRow In ds.Tables(0).Rows
                     If CDate(Row(columnIndex)) <= ExpDate Then
@@ -1988,15 +1988,15 @@ Public Class Maintenance
         Dim fieldList As New List(Of DAODataCommand.ISelectField)
         fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBA.Fn(Common.Schema.BillingAccount.Fields.Account_Name, True)))
         fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBHist.Fn(BilledHistory.Fields.History_GUID, True)))
-        fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBHist.Fn(BilledHistory.Fields.Account_GUID, True)))
+        fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBHist.Fn(BilledHistory.Fields.BillingAccountGUID, True)))
         fieldList.Add(DAODataCommand.SelectField.Create(schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BillFolderType, True), "Period_Folder"))
         fieldList.Add(DAODataCommand.SelectField.Create(schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.BillFolderType, True), "Account_Folder"))
         builderHelper.AddSelectClauseWithFieldList(fieldList, False)
 
         builderHelper.AddFromClause()
-        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.Account_GUID), schBA.TableName, schBA.Fn(Common.Schema.BillingAccount.Fields.GUID), True, Nothing, False)
-        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.History_GUID), schBillHistFolderAssoc.TableName, schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BillHistory_GUID), False, Nothing, False)
-        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.Account_GUID), schBillAcctFolderAssoc.TableName, schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.Account_GUID), False, Nothing, False)
+        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.BillingAccountGUID), schBA.TableName, schBA.Fn(Common.Schema.BillingAccount.Fields.GUID), True, Nothing, False)
+        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.History_GUID), schBillHistFolderAssoc.TableName, schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BilledHistoryGUID), False, Nothing, False)
+        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.BillingAccountGUID), schBillAcctFolderAssoc.TableName, schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.Account_GUID), False, Nothing, False)
         builderHelper.AddWhereClauseFromSearchGroup(searchGroup, True)
         builderHelper.AddRawSQLText(" ORDER BY " & schBA.Fn(Common.Schema.BillingAccount.Fields.Account_Name, True))
         Using sqlCmd As DbCommand = builderHelper.BuildDbCommand(True)
@@ -2039,7 +2039,7 @@ Public Class Maintenance
     End Function
     Private Sub GetAttachFileTypes(ByVal p_modelState As Utilities.ModelState)
         Dim dbHelper As New DAOHelper
-        Dim schAttachFileType As New AttachFileType
+        Dim schAttachFileType As New Schema.AttachFileType
         Dim daoHelperCommandBuilder As DAOHelper.DAOCommandBuilder
         daoHelperCommandBuilder = New DAOHelper.DAOCommandBuilder(dbHelper)
         daoHelperCommandBuilder.AddRawSQLText("Select * ")
@@ -2160,7 +2160,7 @@ Public Class Maintenance
             Dim userResItems As UserReservedItems = New UserReservedItems
             If dtReserved.Rows.Count > 0 Then
                 For Each currentRow In dtReserved.Rows
-                    rowAssignmentGUID = CType(currentRow(userResItems.Fn(UserReservedItems.Fields.Assignment_GUID)), Guid)
+                    rowAssignmentGUID = CType(currentRow(userResItems.Fn(UserReservedItems.Fields.AssignmentGUID)), Guid)
                     If assignmentGuid <> rowAssignmentGUID Then
                         Dim actualUserGUID As Guid = CType(currentRow(userResItems.Fn(UserReservedItems.Fields.UserGUID)), Guid)
                         Dim actualUser As Unique.DTO.Table.UserLookup.DTOBasic = GetUserLookupByGuid(actualUserGUID)
@@ -2187,7 +2187,7 @@ Public Class Maintenance
             dtReserved = GetUserReservedItems_Blank()
             currentRow = dtReserved.NewRow
             currentRow(userResItems.Fn(UserReservedItems.Fields.UserReservedItems_GUID)) = Guid.NewGuid
-            currentRow(userResItems.Fn(UserReservedItems.Fields.Assignment_GUID)) = assignmentGuid
+            currentRow(userResItems.Fn(UserReservedItems.Fields.AssignmentGUID)) = assignmentGuid
             currentRow(userResItems.Fn(UserReservedItems.Fields.CairsDataTable)) = tableName
             currentRow(userResItems.Fn(UserReservedItems.Fields.ButtonNumber)) = ButNum
             currentRow(userResItems.Fn(UserReservedItems.Fields.ItemGUID)) = itemGuid
@@ -2212,12 +2212,12 @@ Public Class Maintenance
             Dim currentRow As DataRow
             Dim itemGuid As Guid
             Dim resDataTable As DataTable
-            Dim schPortDetail As New PortDetail
+            Dim schPortDetail As New Schema.PortDetail
             For Each currentRow In dtTable.Rows
                 If tableName = "NumberPlanListing" Then
 
                 ElseIf tableName = "PortDetail" Then
-                    itemGuid = CType(currentRow.Item(schPortDetail.Fn(PortDetail.Fields.GUID)), Guid)
+                    itemGuid = CType(currentRow.Item(schPortDetail.Fn(Schema.PortDetail.Fields.GUID)), Guid)
                 End If
 
                 resDataTable = GetUserReservedItems_ItemGUID(itemGuid)
@@ -2376,7 +2376,7 @@ Public Class Maintenance
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         builder.AddRawSQLText("SELECT * From " & schAssignmentList.ViewName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schAssignmentList.Fn(View.AssignmentList.Fields.Main_GUID), "=", mainGUID, DbType.Guid)
+        builder.AddSQLExpression(schAssignmentList.Fn(View.AssignmentList.Fields.GUID), "=", mainGUID, DbType.Guid)
         Return builder.BuildDbCommand(True)
     End Function
 
@@ -2386,7 +2386,7 @@ Public Class Maintenance
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         builder.AddRawSQLText("SELECT * From " & schAssignmentList.ViewName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schNumberPlanListing.Fn(NumberPlanListing.Fields.NumberListingGUID), "=", numberPlanListingGUID, DbType.Guid)
+        builder.AddSQLExpression(schNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.NumberListingGUID), "=", numberPlanListingGUID, DbType.Guid)
         Return builder.BuildDbCommand(True)
     End Function
 
@@ -2403,7 +2403,7 @@ Public Class Maintenance
         Dim schUserReservedItems As New UserReservedItems
         builder.AddRawSQLText("DELETE FROM " & schUserReservedItems.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.Assignment_GUID), "=", assignmentGUID, DbType.Guid)
+        builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.AssignmentGUID), "=", assignmentGUID, DbType.Guid)
         Return builder.BuildDbCommand(True)
     End Function
     Private Function DeleteUserReservedItems_AssignmentGUID_ButtonNumberCommand(ByVal doHelper As DAOHelper, ByVal assignmentGUID As Guid, ByVal buttonNumber As Integer) As DbCommand
@@ -2411,7 +2411,7 @@ Public Class Maintenance
         Dim schUserReservedItems As New UserReservedItems
         builder.AddRawSQLText("DELETE FROM " & schUserReservedItems.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.Assignment_GUID), "=", assignmentGUID, DbType.Guid)
+        builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.AssignmentGUID), "=", assignmentGUID, DbType.Guid)
         builder.AddRawSQLText(" AND (")
         builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.ButtonNumber), "=", buttonNumber, DbType.Int32)
         builder.AddRawSQLText(" )")

@@ -77,9 +77,9 @@ Public Class MultilineHuntGroupManagment
             ' Original values are read because the rows may already be marked Deleted, and
             ' ADO.NET will not return current values from a deleted row.
             Dim position As Integer = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.Position.ToString, DataRowVersion.Original), Integer)
-            Dim huntGroupGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(SwitchHuntGroup.Fields.ID.ToString, DataRowVersion.Original))
+            Dim huntGroupGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.ID.ToString, DataRowVersion.Original))
             Dim currentMemberGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.MemberGUID.ToString, DataRowVersion.Original))
-            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString, DataRowVersion.Original))
+            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString, DataRowVersion.Original))
 
             Dim isPrimaryMember As Boolean = False
 
@@ -249,7 +249,7 @@ Public Class MultilineHuntGroupManagment
             ' Current values are read here, unlike the delete, because the rows are new.
             Dim position As Integer = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.Position.ToString), Integer)
             Dim currentMemberGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.MemberGUID.ToString))
-            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString))
+            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString))
             Dim isPrimaryMember As Boolean = False
             If (currentMemberGuid = primaryID) Then isPrimaryMember = True
 
@@ -411,7 +411,7 @@ Public Class MultilineHuntGroupManagment
             ' the pilot. The member update below runs either way.
             If ds.Tables("SwitchHuntGroupMember").Rows.Count > 0 Then
                 Dim memberHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.MemberGUID.ToString))
-                Dim originalHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString))
+                Dim originalHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString))
 
                 Dim rootHGUpdate As Boolean = False
                 If (memberHuntGroupGuid = originalHuntGroupGuid) Then
@@ -588,7 +588,7 @@ Public Class MultilineHuntGroupManagment
         Dim hg As New Unique.CAIRS.Common.Schema.SwitchHuntGroup
 
         b.AddRawSQLText("SELECT " & hg.Fn(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.HuntType, False) & " FROM " & hg.TableName & " WHERE ")
-        b.AddSQLExpression(hg.Fn(SwitchHuntGroup.Fields.ID, False), "=", huntGroupGuid, DbType.Guid)
+        b.AddSQLExpression(hg.Fn(Schema.SwitchHuntGroup.Fields.ID, False), "=", huntGroupGuid, DbType.Guid)
 
         ' ExecuteScalar gives Nothing when no group has this ID and DBNull when the type is
         ' empty. Either one is stored as is.

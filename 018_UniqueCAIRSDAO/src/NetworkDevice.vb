@@ -30,7 +30,7 @@ Public Class NetworkDevice
         Dim l_SBHelper = New DAOBaseHelper(m_actionClass, "Network Device") With {
                                                         .SourceSchema = New Common.Schema.NetworkDevice,
                                                         .BilledAssignmentAssocSchema = New Common.Schema.BilledAssignmentNetworkDeviceAssoc,
-                                                        .BilledAssignmentPrimaryNameField = Common.Schema.NetworkDevice.Fields.DeviceName.ToString
+                                                        .BilledAssignmentPrimaryNameField = Common.Schema.NetworkDevice.Fields.Network_Device_Name.ToString
                                                     }
 
         ' Displays.

@@ -136,7 +136,7 @@ Public Class NumberPlan
         Dim SwitchGUIDFieldName As String = Schema.View.NumberPlanBySiteAndSwitch.AdditionalFields.SwitchGUID.ToString
 
         Dim SiteGUIDFieldName As String = Schema.View.NumberPlanBySiteAndSwitch.AdditionalFields.SiteGUID.ToString
-        Dim searchGroup As New Search.Group(SearchOperator.AND_ALL)
+        Dim searchGroup As New Search.Group(SearchOperator.[AND])
 
         ' An empty switch GUID or a missing or empty site GUID skips that filter. When both
         ' are skipped, no switch or site condition is added.
@@ -162,9 +162,9 @@ Public Class NumberPlan
         If Not p_modelState.HashTable.Contains("GUID") Then Throw New ArgumentNullException("GUID is a required field")
         If Not p_modelState.HashTable.Contains("SwitchGUID") Then Throw New NullReferenceException("SwitchGUID is a required field")
 
-        Dim recordsToSync As Schema.SwitchSyncProject.RecordsToSync = Schema.SwitchSyncProject.RecordsToSync.All
+        Dim recordsToSync As DTO.Table.SwitchSyncProject.RecordsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.All
         If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then
-            recordsToSync = CType(CInt(p_modelState.HashTable("SwitchDataSync.RecordsToSync")), Schema.SwitchSyncProject.RecordsToSync)
+            recordsToSync = CType(CInt(p_modelState.HashTable("SwitchDataSync.RecordsToSync")), DTO.Table.SwitchSyncProject.RecordsToSync)
         End If
 
         Dim numberPlanGUID As Guid = DirectCast(p_modelState.HashTable("GUID"), Guid)
@@ -302,7 +302,7 @@ Public Class NumberPlan
         Dim dh As New DAOHelper
         Dim builder As New DAOHelper.DAOCommandBuilder(dh)
         builder.AddRawSQLText("INSERT INTO NumberPlanSwitchAssociation VALUES (")
-        builder.AddSQLParameter(Schema.NumberPlanSwitchAssociation.Fields.NumberPlanMainGUID.ToString, numberPlanGuid, DbType.Guid)
+        builder.AddSQLParameter(Schema.NumberPlanSwitchAssociation.Fields.NumberPlanGUID.ToString, numberPlanGuid, DbType.Guid)
         builder.AddCommaToSQLText()
         builder.AddSQLParameter(Schema.NumberPlanSwitchAssociation.Fields.SwitchDataCAIRSGUID.ToString, switchGuid, DbType.Guid)
         builder.AddRawSQLText(")")

@@ -25,10 +25,10 @@ Public Class NumberPlanAlternateRange
     ''' Shared because it supplies the argument to MyBase.New, where instance members cannot be
     ''' used yet. Each construction replaces m_actionClass.
     ''' </summary>
-    Private Shared Function Settings() As Unique.CoreBase.Root.DAOCore.DAOBase.DAOBaseHelper
+    Private Shared Function Settings() As DAOBase.DAOBaseHelper
         m_actionClass = New Unique.CAIRS.Common.Actions.NumberPlanAlternateRange
 
-        Dim helper As New Unique.CoreBase.Root.DAOCore.DAOBase.DAOBaseHelper(m_actionClass, "Number Plan Alternate Range")
+        Dim helper As New DAOBase.DAOBaseHelper(m_actionClass, "Number Plan Alternate Range")
         helper.ParentGuidFieldName = m_actionClass.DisplayList.ParentGUIDFieldName
 
         helper.SourceSchema = New Unique.CAIRS.Common.Schema.NumberPlanAlternateRange

@@ -24,10 +24,10 @@ Public Class NumberPlanAlternateRangeListing
     ''' Shared because it supplies the argument to MyBase.New. Each construction replaces
     ''' m_actionClass.
     ''' </summary>
-    Private Shared Function Settings() As Unique.CoreBase.Root.DAOCore.DAOBase.DAOBaseHelper
+    Private Shared Function Settings() As DAOBase.DAOBaseHelper
         m_actionClass = New Unique.CAIRS.Common.Actions.NumberPlanAlternateRangeListing
 
-        Dim helper As New Unique.CoreBase.Root.DAOCore.DAOBase.DAOBaseHelper(m_actionClass, "Number Plan Alternate Range Listing")
+        Dim helper As New DAOBase.DAOBaseHelper(m_actionClass, "Number Plan Alternate Range Listing")
         helper.ParentGuidFieldName = m_actionClass.DisplayList.ParentGUIDFieldName
 
         helper.SourceSchema = New Unique.CAIRS.Common.Schema.NumberPlanAlternateRangeListing

@@ -31,7 +31,7 @@ Public Class NumberPlanListing
         With baseHelper
             .ParentGuidFieldName = Common.Schema.NumberPlanListing.Fields.NumberPlanGUID.ToString
             .PrimarySortField = Common.Schema.NumberPlanListing.Fields.NumberPlanGUID.ToString
-            .SecondarySortField = Common.Schema.NumberPlanListing.Fields.Number.ToString
+            .SecondarySortField = Common.Schema.NumberPlanListing.Fields.Directory_Number.ToString
             .Actions.SelectKey = "NumberPlanListing.SELECT"
             .Displays.List = "NumberPlanListing.List"
             .Displays.InsertUpdate = "NumberPlanListing.List"
@@ -135,12 +135,12 @@ Public Class NumberPlanListing
         'search items for range and list,  so if you searching in the range list screen 5100 to 5200, then search in NPL list
         'you will only see listings between 5100 and 5200
 
-        Dim startItemFieldName As String = Common.Schema.NumberPlanRangeOverview.Fields.Range_Start_Listing.ToString
-        Dim endItemFieldName As String = Common.Schema.NumberPlanRangeOverview.Fields.Range_End_Listing.ToString
+        Dim startItemFieldName As String = Common.Schema.NumberPlanRangeOverview.Fields.Start_Number.ToString
+        Dim endItemFieldName As String = Common.Schema.NumberPlanRangeOverview.Fields.End_Number.ToString
         If p_modelState.HashTable.Contains(startItemFieldName) AndAlso p_modelState.HashTable.Contains(endItemFieldName) Then
             Dim startNum As String = p_modelState.HashTable(startItemFieldName).ToString
             Dim endNum As String = p_modelState.HashTable(endItemFieldName).ToString
-            Dim listingFieldName As String = Common.Schema.NumberPlanListing.Fields.Number.ToString
+            Dim listingFieldName As String = Common.Schema.NumberPlanListing.Fields.Directory_Number.ToString
             ' The bounds compare as text, so they follow character order, not numeric value;
             ' for numbers of equal length the two agree. Example: 5100 to 5200 keeps 5150 and
             ' drops 5201.
@@ -177,8 +177,8 @@ Public Class NumberPlanListing
         cmdBuilder.AddRawSQLText(String.Format("SELECT DISTINCT {0}, {1} From {2}", Schema.View.DirectoryNumberBySwitch.Fields.Number_Main, Schema.View.DirectoryNumberBySwitch.Fields.SwitchGUID, schemaDNBS.ViewName))
         ' The GUID is a Guid value, so its text form is inlined. Only rows with status
         ' 'Assigned' are returned, one per distinct number and switch.
-        cmdBuilder.AddRawSQLText(String.Format(" WHERE {0}='{1}' and {2}='Assigned'", Schema.View.DirectoryNumberBySwitch.Fields.NumberPlanMainGUID, numberPlanMainGuid, Schema.View.DirectoryNumberBySwitch.Fields.Number_Status))
-        cmdBuilder.AddRawSQLText(String.Format(" ORDER BY {0}", Schema.NumberPlanListing.Fields.Number))
+        cmdBuilder.AddRawSQLText(String.Format(" WHERE {0}='{1}' and {2}='Assigned'", Schema.View.DirectoryNumberBySwitch.Fields.NumberPlanGUID, numberPlanMainGuid, Schema.View.DirectoryNumberBySwitch.Fields.Status))
+        cmdBuilder.AddRawSQLText(String.Format(" ORDER BY {0}", Schema.NumberPlanListing.Fields.Directory_Number))
         Return cmdBuilder.BuildDbCommand(True)
     End Function
 
@@ -235,7 +235,7 @@ Public Class NumberPlanListing
             Else
                 For Each dcListing As DataColumn In dtListings.Columns
                     If drListing(dcListing).ToString <> lastListingRow(dcListing).ToString Then
-                        If dcListing.ColumnName = schListing.Fn(Schema.NumberPlanListing.Fields.Number, False) Then
+                        If dcListing.ColumnName = schListing.Fn(Schema.NumberPlanListing.Fields.Directory_Number, False) Then
                             isNewRange = Not Me.DoListRange_FillRangeTable_IsNumberSequential(dcListing, drListing, lastListingRow)
                         Else
                             ' different objectid's are allowed
@@ -266,7 +266,7 @@ Public Class NumberPlanListing
 
     Private Sub DoListRange_FillRangeTable_CompleteRange(ByVal drRange As DataRow, ByVal lastListingRow As DataRow, ByVal schListing As Schema.NumberPlanListing, ByVal schRange As Schema.NumberPlanRangeOverview)
         If drRange Is Nothing Then Exit Sub
-        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_End_Listing, False)) = lastListingRow(schListing.Fn(Schema.NumberPlanListing.Fields.Number, False))
+        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.End_Number, False)) = lastListingRow(schListing.Fn(Schema.NumberPlanListing.Fields.Directory_Number, False))
     End Sub
 
     ''' <summary>
@@ -308,10 +308,10 @@ Public Class NumberPlanListing
 
     Private Function DoListRange_FillRangeTable_StartNewRange(ByVal dtRange As DataTable, ByVal drListing As DataRow, ByVal schListing As Schema.NumberPlanListing, ByVal schRange As Schema.NumberPlanRangeOverview) As DataRow
         Dim drRange As DataRow = dtRange.NewRow
-        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.NumberPlanMainGUID, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.NumberPlanGUID, False))
-        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.RangeSwitch, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.SwitchGUID, False))
-        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.RangeNumberType, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.NumberType, False))
-        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_Start_Listing, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.Number, False))
+        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.NumberPlanGUID, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.NumberPlanGUID, False))
+        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Switch_Name, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.SwitchGUID, False))
+        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Number_Type, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.Number_Type, False))
+        drRange(schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Start_Number, False)) = drListing(schListing.Fn(Schema.NumberPlanListing.Fields.Directory_Number, False))
         dtRange.Rows.Add(drRange)
         Return drRange
     End Function
@@ -372,7 +372,7 @@ Public Class NumberPlanListing
             cmdBuilder.AddCommaToSQLText()
             ' Number is ordered as text. For numbers of equal length this matches numeric
             ' order, which the sequence check relies on.
-            cmdBuilder.AddRawSQLText(schListing.Fn(Schema.NumberPlanListing.Fields.Number, False))
+            cmdBuilder.AddRawSQLText(schListing.Fn(Schema.NumberPlanListing.Fields.Directory_Number, False))
             Return daoHelp.FillDataTable(cmdBuilder.BuildDbCommand(True), schListing.TableName, True, False)
         End If
     End Function
@@ -388,11 +388,11 @@ Public Class NumberPlanListing
             hidden = False
             Select Case dcRange.ColumnName
                 Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.ObjectID, False) _
-                  , schRange.Fn(Schema.NumberPlanRangeOverview.Fields.NumberPlanMainGUID, False)
+                  , schRange.Fn(Schema.NumberPlanRangeOverview.Fields.NumberPlanGUID, False)
                     ' ObjectID and the plan GUID are hidden; every other column is shown.
                     hidden = True
 
-                Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.RangeSwitch, False)
+                Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Switch_Name, False)
                     ' The switch column takes the caption of the switch Name field and a
                     ' dropdown built from the switch list loaded here.
                     dcRange.Caption = Replace(Schema.Switch.Fields.Name.ToString, "_", Space(1))
@@ -402,7 +402,7 @@ Public Class NumberPlanListing
                     switchBusiness.DoSwitchList(p_modelState, m_UserPrivs, True, dcRange.ColumnName)
                     switchBusiness.BuildSwitchDropdownFromLoadedSwitchList(p_modelState, dcRange)
 
-                Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.RangeNumberType, False)
+                Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Number_Type, False)
                     Dim dropDowns As New DropDowns(dtRange.DataSet, dtRange, m_UserPrivs, p_modelState)
                     dropDowns.BuildDropDownForNumberPlanNumberType(dcRange)
             End Select
@@ -442,10 +442,10 @@ Public Class NumberPlanListing
         If Not p_modelState.HashTable.Contains("GUID") Then Throw New ArgumentNullException("GUID is a required field")
         If Not p_modelState.HashTable.Contains("SwitchGUID") Then Throw New NullReferenceException("SwitchGUID is a required field")
         ' Defaults to all out-of-sync rows when the caller gives no choice.
-        Dim recordsToProcess As Schema.SwitchSyncProject.RecordsToSync = Schema.SwitchSyncProject.RecordsToSync.AllOutOfSync
+        Dim recordsToProcess As DTO.Table.SwitchSyncProject.RecordsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.AllOutOfSync
         ' Users can set which records get processed
         If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then
-            recordsToProcess = CType(p_modelState.HashTable("SwitchDataSync.RecordsToSync"), Schema.SwitchSyncProject.RecordsToSync)
+            recordsToProcess = CType(p_modelState.HashTable("SwitchDataSync.RecordsToSync"), DTO.Table.SwitchSyncProject.RecordsToSync)
         End If
         Dim switchSyncGUID As Guid = p_modelState.HashTable("GUID")
         ' Nested requests from the per-row handlers run with these privileges, so they must be
@@ -580,8 +580,8 @@ Public Class NumberPlanListing
             drListing(Schema.NumberPlanListing.Fields.NumberPlanGUID.ToString) = commercialGuid
             ' The number is trimmed here and in the lookup, so " 5100 " and "5100" are the
             ' same listing.
-            drListing(Schema.NumberPlanListing.Fields.Number.ToString) = Convert.ToString(p_modelState.HashTable("Directory_Main")).Trim
-            drListing(Schema.NumberPlanListing.Fields.NumberType.ToString) = Schema.NumberPlanListing.NumberType.CUCM
+            drListing(Schema.NumberPlanListing.Fields.Directory_Number.ToString) = Convert.ToString(p_modelState.HashTable("Directory_Main")).Trim
+            drListing(Schema.NumberPlanListing.Fields.Number_Type.ToString) = Schema.NumberPlanListing.NumberType.CUCM
             dtListings.Rows.Add(drListing)
 
             Dim ds As New DataSet
@@ -773,8 +773,8 @@ Public Class NumberPlanListing
                                                             , schemaQuery.npl.Fn(Schema.NumberPlanListing.Fields.GUID, True) _
                                                             , schemaQuery.cd.TableName _
                                                             , schemaQuery.npl.TableName _
-                                                            , schemaQuery.cd.Fn(Schema.CiscoDirectory.Fields.DirectoryNumber, True) _
-                                                            , schemaQuery.npl.Fn(Schema.NumberPlanListing.Fields.Number, True) _
+                                                            , schemaQuery.cd.Fn(Schema.CiscoDirectory.Fields.Directory_Number, True) _
+                                                            , schemaQuery.npl.Fn(Schema.NumberPlanListing.Fields.Directory_Number, True) _
                                                             , schemaQuery.npm.TableName _
                                                             , schemaQuery.npl.Fn(Schema.NumberPlanListing.Fields.NumberPlanGUID, True) _
                                                             , schemaQuery.npm.Fn(Schema.NumberPlanMain.Fields.GUID, True) _
@@ -878,12 +878,12 @@ Public Class NumberPlanListing
         ' With this version, there is no stored proc -
         ' The directory Number by Switch table no longer exists.  
         Dim viewDNBSAS As New Schema.View.DirectoryNumberBySwitchAndSite
-        cmdBuilder.AddRawSQLText("SELECT DISTINCT GUID, " & viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Number_NumberPlanGUID, False) & " FROM " & viewDNBSAS.ViewName & " WHERE (")
+        cmdBuilder.AddRawSQLText("SELECT DISTINCT GUID, " & viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanGUID, False) & " FROM " & viewDNBSAS.ViewName & " WHERE (")
         Dim lastNumberPlanRow As Integer = numberPlans.Rows.Count - 1
         For rowCounter As Int32 = 0 To lastNumberPlanRow
             ' One equality per plan joined by OR, wrapped in parentheses so the AND terms
             ' below apply to all of them.
-            cmdBuilder.AddSQLExpression(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Number_NumberPlanGUID, False), "=", New Guid(numberPlans.Rows(rowCounter).Item("GUID").ToString), DbType.Guid)
+            cmdBuilder.AddSQLExpression(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanGUID, False), "=", New Guid(numberPlans.Rows(rowCounter).Item("GUID").ToString), DbType.Guid)
             If rowCounter <> lastNumberPlanRow Then cmdBuilder.AddRawSQLText(" OR ")
         Next
         cmdBuilder.AddRawSQLText(") AND ")
@@ -897,9 +897,9 @@ Public Class NumberPlanListing
         End If
         cmdBuilder.AddRawSQLText(" AND ")
         If siteGuid <> Guid.Empty Then
-            cmdBuilder.AddSQLExpression(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Site_GUID, False), "=", siteGuid, DbType.Guid)
+            cmdBuilder.AddSQLExpression(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.SiteGUID, False), "=", siteGuid, DbType.Guid)
         Else
-            cmdBuilder.AddRawSQLText(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Site_GUID, False) & " IS NULL ")
+            cmdBuilder.AddRawSQLText(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.SiteGUID, False) & " IS NULL ")
         End If
 
         Dim cmd As Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
@@ -912,7 +912,7 @@ Public Class NumberPlanListing
         ' When several rows match, the first one returned is used, and its plan GUID is
         ' written back through numberPlanGuid.
         NumberPlanListGuid = CType(dt.Rows(0).Item("GUID"), Guid)
-        numberPlanGuid = CType(dt.Rows(0).Item(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Number_NumberPlanGUID, False)), Guid)
+        numberPlanGuid = CType(dt.Rows(0).Item(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanGUID, False)), Guid)
         Return NumberPlanListGuid
     End Function
 
@@ -1006,11 +1006,11 @@ Public Class NumberPlanListing
         End Sub
 
         Private Sub New_SetValuesFromRangeData()
-            m_startListing = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.Range_Start_Listing).ToString
-            m_endListing = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.Range_End_Listing).ToString
-            m_numberPlanGuid = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.NumberPlanMainGUID)
+            m_startListing = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.Start_Number).ToString
+            m_endListing = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.End_Number).ToString
+            m_numberPlanGuid = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.NumberPlanGUID)
 
-            m_numberTypeObj = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.RangeNumberType)
+            m_numberTypeObj = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.Number_Type)
             ' A null number type becomes EmptyValue, and inserted listings receive that value.
             If Not (m_numberTypeObj Is DBNull.Value) Then
                 m_numberType = CType(m_numberTypeObj, Schema.NumberPlanListing.NumberType)
@@ -1021,7 +1021,7 @@ Public Class NumberPlanListing
             ' DBNull leaves m_switchGuid with no value. Comparing it with Guid.Empty then
             ' yields Nothing, which If treats as False. So a null switch is never written on
             ' insert and leaves the stored switch untouched on update.
-            m_switchGuidObj = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.RangeSwitch)
+            m_switchGuidObj = Me.RangeFieldValue(Schema.NumberPlanRangeOverview.Fields.Switch_Name)
             If m_switchGuidObj Is DBNull.Value Then
                 m_switchGuid = New Nullable(Of Guid)
             Else
@@ -1040,8 +1040,8 @@ Public Class NumberPlanListing
             cmdBuilder.AddRawSQLText("SELECT * FROM ")
             cmdBuilder.AddRawSQLText(viewNPL)
             Dim searchGroup As New Search.Group(Search.SearchOperator.And)
-            searchGroup.AddItemToSearch(New Search.Item(Schema.NumberPlanListing.Fields.Number.ToString, ">=", StartListing, DbType.String, "", Search.SimpleSqlFunctionType.None))
-            searchGroup.AddItemToSearch(New Search.Item(Schema.NumberPlanListing.Fields.Number.ToString, "<=", EndListing, DbType.String, "", Search.SimpleSqlFunctionType.None))
+            searchGroup.AddItemToSearch(New Search.Item(Schema.NumberPlanListing.Fields.Directory_Number.ToString, ">=", StartListing, DbType.String, "", Search.SimpleSqlFunctionType.None))
+            searchGroup.AddItemToSearch(New Search.Item(Schema.NumberPlanListing.Fields.Directory_Number.ToString, "<=", EndListing, DbType.String, "", Search.SimpleSqlFunctionType.None))
             searchGroup.AddItemToSearch(New Search.Item(Schema.NumberPlanListing.Fields.NumberPlanGUID.ToString, "=", m_numberPlanGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
             cmdBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
             Return cmdBuilder.BuildDbCommand(True)
@@ -1204,7 +1204,7 @@ Public Class NumberPlanListing
                 builder.AddRawSQLText(") FROM ")
                 builder.AddRawSQLText("NumberPlanListing")
                 builder.AddRawSQLText(" WHERE ")
-                builder.AddSQLExpression(Common.Schema.NumberPlanListing.Fields.Number.ToString, "=", directoryNumber, DbType.String)
+                builder.AddSQLExpression(Common.Schema.NumberPlanListing.Fields.Directory_Number.ToString, "=", directoryNumber, DbType.String)
                 builder.AddRawSQLText(" AND ")
                 builder.AddSQLExpression(Common.Schema.NumberPlanListing.Fields.NumberPlanGUID.ToString, "=", m_numberPlanGuid, DbType.Guid)
                 m_dataCmdBuilderNumberExists = builder.BuildDbCommand(True)
@@ -1241,7 +1241,7 @@ Public Class NumberPlanListing
             ' A null number type in the range row keeps each listing's stored type; only a
             ' supplied type is written.
             If Not (m_numberTypeObj Is DBNull.Value) Then
-                drListing(Schema.NumberPlanListing.Fields.NumberType.ToString) = m_numberType
+                drListing(Schema.NumberPlanListing.Fields.Number_Type.ToString) = m_numberType
             End If
             ' There are three cases. Guid.Empty clears the listing's switch, any other GUID
             ' replaces it, and no value (the range's switch was DBNull) keeps what is stored.
@@ -1267,13 +1267,13 @@ Public Class NumberPlanListing
             '    The start and end must be 4 long
 
             If Me.StartListing.Length = 0 Then
-                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_Start_Listing, True) & " must not be empty.")
+                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Start_Number, True) & " must not be empty.")
             End If
             If Me.EndListing.Length = 0 Then
-                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_End_Listing, True) & " must not be empty.")
+                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.End_Number, True) & " must not be empty.")
             End If
             If Me.StartListing.Length <> Me.EndListing.Length Then
-                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_Start_Listing, True) & " must be the same length as the " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_End_Listing, True))
+                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Start_Number, True) & " must be the same length as the " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.End_Number, True))
             End If
 
             If Me.StartListing.Length > 4 Then
@@ -1288,7 +1288,7 @@ Public Class NumberPlanListing
             ' With the prefix already equal, comparing suffixes orders the whole numbers:
             ' "551200" to "551299" passes, while "551299" to "551200" is rejected.
             If Me.ListingSuffixStart > Me.ListingSuffixEnd Then
-                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_Start_Listing, True) & " must be less than or equal to the " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Range_End_Listing, True))
+                Throw New UniqueException("The " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Start_Number, True) & " must be less than or equal to the " & m_schRange.Fn(Schema.NumberPlanRangeOverview.Fields.End_Number, True))
             End If
         End Sub
 

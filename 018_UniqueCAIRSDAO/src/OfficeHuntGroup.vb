@@ -20,7 +20,7 @@ Public Class OfficeHuntGroup : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper(New CAIRS.Common.Actions.OfficeHuntGroup, "Office Hunt Group")
-        result.PrimarySortField = Common.Schema.OfficeHuntGroup.Fields.Name.ToString
+        result.PrimarySortField = Common.Schema.OfficeHuntGroup.Fields.Office_Hunt_Name.ToString
         result.SourceSchema = New Common.Schema.OfficeHuntGroup
         With result.Displays
             .InsertUpdate = "OfficeHuntGroup.InsertUpdate"

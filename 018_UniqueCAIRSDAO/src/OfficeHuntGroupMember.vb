@@ -21,8 +21,8 @@ Public Class OfficeHuntGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper("Office Hunt Group Member", DAOBaseHelper.Options.None)
         result.PrimarySortField = Common.Schema.OfficeHuntGroupMember.Fields.Number.ToString
-        result.ParentGuidFieldName = Common.Schema.OfficeHuntGroupMember.Fields.Office_Hunt_Group_GUID.ToString
-        result.PrimaryKeyName = Common.Schema.OfficeHuntGroupMember.Fields.Office_Hunt_Group_GUID.ToString
+        result.ParentGuidFieldName = Common.Schema.OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString
+        result.PrimaryKeyName = Common.Schema.OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString
         result.SourceSchema = New Common.Schema.OfficeHuntGroupMember
         With result.Actions
             .SelectKey = "OfficeHuntGroupMember.SELECT"
@@ -90,7 +90,7 @@ Public Class OfficeHuntGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
     Private Function BuildDropDownSearchGroup(ByVal switchGUID As Guid) As Search.Group
 
         Dim formSG As New Search.Group()
-        Dim switchGuidSI As New Search.Item(Common.Schema.OfficeHuntGroup.Fields.Switch_GUID.ToString, "=", switchGUID, DbType.Guid)
+        Dim switchGuidSI As New Search.Item(Common.Schema.OfficeHuntGroup.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid)
         formSG.Items.Add(switchGuidSI)
         Return formSG
 
@@ -109,14 +109,14 @@ Public Class OfficeHuntGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         ' Each row's GUID is compared with both the group GUID and the directory line GUID,
         ' and all conditions are OR'd. A row matches whether the GUID is a group's or a
         ' member's line.
-        Dim aGroup As New Search.Group(Search.SearchOperator.OrSearchOperator)
+        Dim aGroup As New Search.Group(Search.SearchOperator.[OR])
         Dim itemguid As Search.Item
         For Each row As DataRow In oTable.Rows
 
-            itemguid = New Search.Item(Common.Schema.OfficeHuntGroupMember.Fields.Office_Hunt_Group_GUID.ToString, "=", row(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid)
+            itemguid = New Search.Item(Common.Schema.OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString, "=", row(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid)
             aGroup.AddItemToSearch(itemguid)
 
-            itemguid = New Search.Item(Common.Schema.OfficeHuntGroupMember.Fields.Directory_Line_GUID.ToString, "=", row(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid)
+            itemguid = New Search.Item(Common.Schema.OfficeHuntGroupMember.Fields.Number.ToString, "=", row(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid)
             aGroup.AddItemToSearch(itemguid)
 
         Next
@@ -147,9 +147,9 @@ Public Class OfficeHuntGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         ' value OR directory line GUID = value. When no rows match, nothing is deleted and no
         ' error is raised.
         builder.AddRawSQLText("DELETE FROM " & memberSchema.TableName & " WHERE ")
-        builder.AddSQLExpression(memberSchema.Fn(Common.Schema.OfficeHuntGroupMember.Fields.Office_Hunt_Group_GUID, False), "=", paramGuid, DbType.Guid)
+        builder.AddSQLExpression(memberSchema.Fn(Common.Schema.OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID, False), "=", paramGuid, DbType.Guid)
         builder.AddRawSQLText(" OR ")
-        builder.AddSQLExpression(memberSchema.Fn(Common.Schema.OfficeHuntGroupMember.Fields.Directory_Line_GUID, False), "=", paramGuid, DbType.Guid)
+        builder.AddSQLExpression(memberSchema.Fn(Common.Schema.OfficeHuntGroupMember.Fields.Number, False), "=", paramGuid, DbType.Guid)
         Dim cmd As System.Data.Common.DbCommand = builder.BuildDbCommand(True)
         helper.DB.ExecuteNonQuery(cmd)
 

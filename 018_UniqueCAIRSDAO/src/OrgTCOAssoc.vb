@@ -24,12 +24,12 @@ Public Class OrgTCOAssoc
 	''' </remarks>
 	''' -----------------------------------------------------------------------------
 	Private Shared Function GetSettings() As DAOBaseHelper
-		Dim dbh As New DAOBaseHelper(New Actions.OrgTCOAssoc(), "TCO Organization")
+		Dim dbh As New DAOBaseHelper(New Common.Actions.OrgTCOAssoc(), "TCO Organization")
 
-		dbh.PrimarySortField = Schema.OrgTCOAssoc.Fields.Name.ToString()
-		dbh.SourceSchema = New Schema.OrgTCOAssoc()
+		dbh.PrimarySortField = Common.Schema.OrgTCOAssoc.Fields.OrgGUID.ToString()
+		dbh.SourceSchema = New Common.Schema.OrgTCOAssoc()
 		' No list display is set here; only the insert/update display is configured.
-		dbh.Displays.InsertUpdate = Display.Keys.OrgTCOAssoc.InsertUpdateKey
+		dbh.Displays.InsertUpdate = Common.Display.Keys.OrgTCOAssoc.InsertUpdateKey
 
 		Return dbh
 	End Function

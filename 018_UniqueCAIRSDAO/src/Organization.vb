@@ -111,7 +111,7 @@ Public Class Organization
         Dim displayItem As New OrganizationManagement.DisplayListForTree
 
         ' Add search group to display top level only:
-        Dim sg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.Also)
+        Dim sg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         ' Limits the tree to roots, whose parent reference is NULL. The search group reaches the
         ' list through the model state.
         sg.AddItemToSearch(New Unique.Utilities.Search.Item(displayItem.SchemaRef.Fn(OrgData.Fields.ParentOrganizationGUID), " IS ", DBNull.Value, DbType.Guid))
@@ -750,8 +750,8 @@ Public Class Organization
     End Function
 
     Private Function GetMaxOrgLevel() As Byte
-        Dim schOrgLvl As New OrgLevel
-        Dim levelField As String = schOrgLvl.Fn(OrgLevel.Fields.LevelNumber)
+        Dim schOrgLvl As New Schema.OrgLevel
+        Dim levelField As String = schOrgLvl.Fn(Schema.OrgLevel.Fields.LevelNumber)
 
         Dim daoManager As Unique.CoreBase.Root.DAOCore.IDAOManager = DAOFactory.CreateGeneralDAOManager()
         Dim cmdBuilder As ICommandBuilder = daoManager.CreateCommandBuilder()

@@ -40,7 +40,7 @@ Public Class OrganizationAccountAssoc : Inherits DAOBase
     ' type set as SourceSchema.
     Dim dao As New DAOAccountAssoc
 
-    dao.DoList(p_modelState, New BillingAccountOrgAssoc)
+    dao.DoList(p_modelState, New Common.Schema.BillingAccountOrgAssoc)
   End Sub
 
 
@@ -49,7 +49,7 @@ Public Class OrganizationAccountAssoc : Inherits DAOBase
     ' DAOAccountAssoc.
     Dim dao As New DAOAccountAssoc
 
-    dao.DoUpdate(p_modelState, New BillingAccountOrgAssoc)
+    dao.DoUpdate(p_modelState, New Common.Schema.BillingAccountOrgAssoc)
   End Sub
 
 

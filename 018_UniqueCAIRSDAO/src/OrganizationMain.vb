@@ -5,6 +5,6 @@ Public Class OrganizationMain
     Inherits DAOCoreBase
 
     Public Sub New()
-        MyBase.New(New Unique.CoreBase.DAO.DAOBase.DAOBaseHelper(String.Empty, Unique.CoreBase.DAO.DAOBase.DAOBaseHelper.Options.None))
+        MyBase.New(New DAOBase.DAOBaseHelper(String.Empty, DAOBase.DAOBaseHelper.Options.None))
     End Sub
 End Class

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CoreBase.ActionBase
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common.Schema

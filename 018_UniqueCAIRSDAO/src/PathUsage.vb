@@ -15,7 +15,7 @@ Public Class PathUsage
                     New Common.Actions.PathUsage(), _
                     "Path Usage")
 
-    HelperSettings.PrimarySortField = CairsSchema.PathUsage.Fields.PathUsageName.ToString
+    HelperSettings.PrimarySortField = CairsSchema.PathUsage.Fields.Path_Usage.ToString
 
     With HelperSettings
       .SourceSchema = New CairsSchema.PathUsage
@@ -43,6 +43,6 @@ Public Class PathUsage
   Private Function PathUsageInUse(ByVal daoHelper As DAOHelper, ByVal deleteRecordGuid As Guid) As Boolean
     Dim cPath As New CairsSchema.CrossPath
     Return RecordInUse(daoHelper, deleteRecordGuid, _
-                       cPath.TableName, cPath.Fn(CairsSchema.CrossPath.Fields.CrossPathPathUsageGuid, False))
+                       cPath.TableName, cPath.Fn(CairsSchema.CrossPath.Fields.PathUsageGUID, False))
   End Function
 End Class 'PathUsage

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.Utilities
 Imports Unique.CAIRS.Localization.Localizer
@@ -13,8 +14,8 @@ Public Class PortAssigned : Inherits DAOBase
         result.SourceSchema = viewSchema
         result.Displays.List = "PortAssigned.List"
         result.Displays.InsertUpdate = "PortAssigned.InsertUpdate"
-        result.PrimarySortField = viewSchema.Fn(Schema.PortDetail.Fields.Port)
-        result.ParentGuidFieldName = viewSchema.Fn(Schema.PortDetail.Fields.SwitchGuid)
+        result.PrimarySortField = viewSchema.Fn(Schema.PortDetail.Fields.Port_Name)
+        result.ParentGuidFieldName = viewSchema.FnAdditional(Schema.View.PortAssigned.AdditionalFields.SwitchGUID)
         Return result
     End Function
 End Class

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.Utilities
 Imports Unique.CAIRS.Localization.Localizer
@@ -13,7 +14,7 @@ Public Class PortAvailable : Inherits DAOBase
         result.SourceSchema = viewSchema
         result.Displays.List = "PortAvailable.List"
         result.Displays.InsertUpdate = "PortAvailable.InsertUpdate"
-        result.PrimarySortField = viewSchema.Fn(Schema.PortDetail.Fields.Port)
+        result.PrimarySortField = viewSchema.Fn(Schema.PortDetail.Fields.Port_Name)
         result.ParentGuidFieldName = viewSchema.Fn(Schema.PortDetail.Fields.SwitchGuid)
         Return result
     End Function

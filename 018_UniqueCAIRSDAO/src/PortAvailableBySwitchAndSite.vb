@@ -168,7 +168,7 @@ Public Class PortAvailableBySwitchAndSite
             Else
                 Using daoHelper As New DAOHelper
                     Dim portAvailableBySwitchAndSite_Unrsrv_PortDetail As New ViewSchema.PrimaryNumberOnSet
-                    Dim set_Main As New SetMain
+                    Dim set_Main As New Common.Schema.SetMain
 
                     Dim dBuilder As New DAOHelper.DAOCommandBuilder(daoHelper)
                     ' Finds the long label of the set whose Strand_Taken_Up points at the assigned
@@ -178,10 +178,10 @@ Public Class PortAvailableBySwitchAndSite
                                                          portAvailableBySwitchAndSite_Unrsrv_PortDetail.ViewName,
                                                          set_Main.TableName,
                                                          portAvailableBySwitchAndSite_Unrsrv_PortDetail.Fn(ViewSchema.PrimaryNumberOnSet.Fields.GUID, True),
-                                                         set_Main.Fn(SetMain.Fields.GUID, True)))
+                                                         set_Main.Fn(Common.Schema.SetMain.Fields.GUID, True)))
                     ' Only the first assigned row is used. If the label matches several rows, the
                     ' rest are ignored.
-                    dBuilder.AddSQLExpression(set_Main.Fn(SetMain.Fields.Strand_Taken_Up, False), "=", assignDS.Tables(0).Rows(0).Item("GUID"), DbType.Guid)
+                    dBuilder.AddSQLExpression(set_Main.Fn(Common.Schema.SetMain.Fields.Strand_Taken_Up, False), "=", assignDS.Tables(0).Rows(0).Item("GUID"), DbType.Guid)
 
                     Using dbCmd As DbCommand = dBuilder.BuildDbCommand(True)
 
@@ -276,7 +276,7 @@ Public Class PortAvailableBySwitchAndSite
         ' A row whose GUID appears among those cross-connect values is left out of the second
         ' table.
         For Each dr As DataRow In portDS.Tables(0).Rows
-            Dim portGuid As Object = dr(PortDetail.Fields.GUID.ToString)
+            Dim portGuid As Object = dr(Common.Schema.PortDetail.Fields.GUID.ToString)
             Dim pos As Integer = dv.Find(portGuid)
             If pos > -1 Then 'a record was found
                 Continue For
@@ -355,7 +355,7 @@ Public Class PortAvailableBySwitchAndSite
             splitOn = " AND "
 
         End If
-        Dim mainSg As New Group(groupOperator)
+        Dim mainSg As New Unique.Utilities.Search.Group(groupOperator)
         Dim searchBreaks() As String = Regex.Split(searchText, splitOn, RegexOptions.IgnoreCase)
         For Each sb As String In searchBreaks
             ' Pieces naming a fixed filter field are dropped silently, so user text cannot

@@ -29,7 +29,7 @@ Public Class PortDetail
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim helper As New DAOBase.DAOBaseHelper("Port Details", DAOBase.DAOBaseHelper.Options.None)
-        helper.PrimarySortField = SchemaLibrary.PortDetail.Fields.PortName.ToString()
+        helper.PrimarySortField = SchemaLibrary.PortDetail.Fields.Port_Name.ToString()
         helper.SourceSchema = New SchemaLibrary.PortDetail
         helper.ParentGuidFieldName = SchemaLibrary.PortDetail.Fields.PortGroupGuid.ToString()
         helper.Actions.SelectKey = "PortDetail.SELECT"
@@ -141,7 +141,7 @@ Public Class PortDetail
     End Sub
 
     Private Sub Do_RequestPorts(ByVal p_modelState As Utilities.ModelState)
-        Dim sr As New SwitchRequest
+        Dim sr As New Common.Schema.SwitchRequest
         Dim sc As New SwitchScript
         Dim switchGUID As Guid = DirectCast(p_modelState.HashTable("SwitchGUID"), Guid)
 
@@ -297,7 +297,7 @@ Public Class PortDetail
         ' and callers must check for them.
         If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
             modState.HashTable.Add("Bad", ds.Tables(0).Rows(0)(sch.Fn(SchemaLibrary.PortDetail.Fields.Bad, False)))
-            modState.HashTable.Add("PortName", ds.Tables(0).Rows(0)(sch.Fn(SchemaLibrary.PortDetail.Fields.PortName, False)))
+            modState.HashTable.Add("PortName", ds.Tables(0).Rows(0)(sch.Fn(SchemaLibrary.PortDetail.Fields.Port_Name, False)))
         End If
     End Sub
 
@@ -305,7 +305,7 @@ Public Class PortDetail
         Dim sch = New SchemaLibrary.PortDetail
         Dim daoCB As New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        daoCB.AddRawSQLText(String.Concat("SELECT ", sch.Fn(SchemaLibrary.PortDetail.Fields.Bad, False), ",", sch.Fn(SchemaLibrary.PortDetail.Fields.PortName, False)))
+        daoCB.AddRawSQLText(String.Concat("SELECT ", sch.Fn(SchemaLibrary.PortDetail.Fields.Bad, False), ",", sch.Fn(SchemaLibrary.PortDetail.Fields.Port_Name, False)))
         daoCB.AddRawSQLText(String.Concat(" FROM ", sch.TableName))
         daoCB.AddRawSQLText(" WHERE ")
         daoCB.AddSQLExpression(sch.Fn(SchemaLibrary.PortDetail.Fields.GUID, True), "=", portGuid, DbType.Guid)
@@ -369,7 +369,7 @@ Public Class PortDetail
     Private Sub Do_GetPortName(ByVal modState As ModelState)
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim daoCB As New DAOHelper.DAOCommandBuilder(dao)
-        daoCB.AddRawSQLText(String.Concat("SELECT ", SchemaLibrary.PortDetail.Fields.PortName.ToString(), " FROM PortDetail WHERE ", SchemaLibrary.PortDetail.Fields.GUID.ToString(), " = "))
+        daoCB.AddRawSQLText(String.Concat("SELECT ", SchemaLibrary.PortDetail.Fields.Port_Name.ToString(), " FROM PortDetail WHERE ", SchemaLibrary.PortDetail.Fields.GUID.ToString(), " = "))
         daoCB.AddSQLParameter(SchemaLibrary.PortDetail.Fields.GUID.ToString(), modState.HashTable("GUID"), DbType.Guid)
         Dim cmd = daoCB.BuildDbCommand(True)
         ' ExecuteScalar returns Nothing when no port has the given GUID, so ReturnValue can be
@@ -422,7 +422,7 @@ Public Class PortDetail
         daoCB.AddSQLExpression(schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, True), "=", schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, False), switchGUID, DbType.Guid, True)
         ' The CASE label depends only on CardType, so it can sit in the select list without
         ' its own GROUP BY entry. Each result row is one card type on the switch.
-        daoCB.AddRawSQLText(String.Concat(" GROUP BY ", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, True)))
+        daoCB.AddRawSQLText(String.Concat(" GROUP BY ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, True)))
 
         Dim dt As DataTable = Nothing
         ' FillTable creates the table, because dt is passed in as Nothing.
@@ -433,7 +433,7 @@ Public Class PortDetail
 
     Private Sub Do_GetPortUsage_AddPortTypesField(ByVal sqlBuilder As DAOHelper.DAOCommandBuilder, ByVal switchGUID As Guid, ByVal schPD As SchemaLibrary.PortDetail, ByVal schPG As SchemaLibrary.PortGroup, ByVal schPU As SchemaLibrary.View.PortAssignedBySwitchAndSite, ByVal schPF As SchemaLibrary.View.PortAvailableBySwitchAndSite)
         Dim ct As SchemaLibrary.PortDetail.CardType
-        Dim cardTypeFieldName = schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, True)
+        Dim cardTypeFieldName = schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, True)
         sqlBuilder.AddRawSQLText("(CASE ")
         ' Every enum value becomes a WHEN branch with its name quoted as a SQL literal.
         ' Renaming or adding a CardType member changes the labels in the report with no other
@@ -468,7 +468,7 @@ Public Class PortDetail
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, True), "=", "SwitchGUIDParam", switchGUID, DbType.Guid, True)
         sqlBuilder.AddRawSQLText(" AND ")
-        sqlBuilder.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, True), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, False), ") AS Used, "))
+        sqlBuilder.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, True), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, False), ") AS Used, "))
     End Sub
 
     Private Sub Do_GetPortUsage_AddFreeField(ByVal sqlBuilder As DAOHelper.DAOCommandBuilder, ByVal switchGUID As Guid, ByVal schPD As SchemaLibrary.PortDetail, ByVal schPG As SchemaLibrary.PortGroup, ByVal schPU As SchemaLibrary.View.PortAssignedBySwitchAndSite, ByVal schPF As SchemaLibrary.View.PortAvailableBySwitchAndSite)
@@ -477,7 +477,7 @@ Public Class PortDetail
         sqlBuilder.AddRawSQLText(String.Concat(" on ", schPF.ViewName, ".", SchemaLibrary.View.PortAvailableBySwitchAndSite.Fields.PortGroupGuid.ToString(), " = ", schPG.TableName, ".", schPG.Fn(SchemaLibrary.PortGroup.Fields.GUID, False)))
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, True), "=", "SwitchGUIDParam", switchGUID, DbType.Guid, True)
-        sqlBuilder.AddRawSQLText(String.Concat(" AND ", schPD.TableName, ".", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, False), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, False), ") AS Free, "))
+        sqlBuilder.AddRawSQLText(String.Concat(" AND ", schPD.TableName, ".", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, False), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, False), ") AS Free, "))
     End Sub
 
     Private Sub Do_GetPortUsage_AddPercentUsedField(ByVal sqlBuilder As DAOHelper.DAOCommandBuilder, ByVal switchGUID As Guid, ByVal schPD As SchemaLibrary.PortDetail, ByVal schPG As SchemaLibrary.PortGroup, ByVal schPU As SchemaLibrary.View.PortAssignedBySwitchAndSite, ByVal schPF As SchemaLibrary.View.PortAvailableBySwitchAndSite)
@@ -486,14 +486,14 @@ Public Class PortDetail
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, True), "=", "SwitchGUIDParam", switchGUID, DbType.Guid, True)
         sqlBuilder.AddRawSQLText(" AND ")
-        sqlBuilder.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, True), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, False), ")/CONVERT(Float,Count(*)) AS [Percentage Used], "))
+        sqlBuilder.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, True), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, False), ")/CONVERT(Float,Count(*)) AS [Percentage Used], "))
     End Sub
 
     Private Sub Do_GetPortUsage_AddPercentAvailableField(ByVal sqlBuilder As DAOHelper.DAOCommandBuilder, ByVal switchGUID As Guid, ByVal schPD As SchemaLibrary.PortDetail, ByVal schPG As SchemaLibrary.PortGroup, ByVal schPU As SchemaLibrary.View.PortAssignedBySwitchAndSite, ByVal schPF As SchemaLibrary.View.PortAvailableBySwitchAndSite)
         sqlBuilder.AddRawSQLText(String.Concat(" (Select count(*) from ", schPF.ViewName, " inner join ", schPG.TableName))
         sqlBuilder.AddRawSQLText(String.Concat(" on ", schPF.ViewName, ".", SchemaLibrary.View.PortAvailableBySwitchAndSite.Fields.PortGroupGuid.ToString(), " = ", schPG.TableName, ".", schPG.Fn(SchemaLibrary.PortGroup.Fields.GUID, False)))
         sqlBuilder.AddRawSQLText(String.Concat(" WHERE ", schPG.TableName, ".", schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, False), " = '", switchGUID.ToString(), "' "))
-        sqlBuilder.AddRawSQLText(String.Concat(" AND ", schPD.TableName, ".", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, False), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.CardType, False), ")/CONVERT(Float,Count(*)) AS [Percentage Free] "))
+        sqlBuilder.AddRawSQLText(String.Concat(" AND ", schPD.TableName, ".", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, False), " = ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Card_Type, False), ")/CONVERT(Float,Count(*)) AS [Percentage Free] "))
     End Sub
 
     '  This is no different then a regular Do_List really.
@@ -560,7 +560,7 @@ Public Class PortDetail
 
         ' If the caller gives no RecordsToSync, every out-of-sync, not-in-switch and
         ' not-in-CAIRS record is processed.
-        Dim recordsToProcess As SwitchSyncProject.RecordsToSync = SwitchSyncProject.RecordsToSync.OutOfSync_And_NotInSwitch_And_NotInCAIRS
+        Dim recordsToProcess As DTO.Table.SwitchSyncProject.RecordsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.OutOfSync_And_NotInSwitch_And_NotInCAIRS
         If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then
             ' The stored value is read with CInt, so it may be any numeric type that converts
             ' to a RecordsToSync member.
@@ -591,11 +591,11 @@ Public Class PortDetail
         ' loop goes on to the next row.
         For i = 0 To dt.Rows.Count - 1
             Try
-                If CInt(dt.Rows(i).Item("Record_State")) = SwitchSyncProject.SwitchSyncType.NotInCairs Then
+                If CInt(dt.Rows(i).Item("Record_State")) = Common.Schema.SwitchSyncProject.SwitchSyncType.NotInCairs Then
                     DoNotInCAIRS(dt.Rows(i))
-                ElseIf CInt(dt.Rows(i).Item("Record_State")) = SwitchSyncProject.SwitchSyncType.NotInSwitch Then
+                ElseIf CInt(dt.Rows(i).Item("Record_State")) = Common.Schema.SwitchSyncProject.SwitchSyncType.NotInSwitch Then
                     DoNotInSwitch(dt.Rows(i))
-                ElseIf CInt(dt.Rows(i).Item("Record_State")) = SwitchSyncProject.SwitchSyncType.OutOfSync Then
+                ElseIf CInt(dt.Rows(i).Item("Record_State")) = Common.Schema.SwitchSyncProject.SwitchSyncType.OutOfSync Then
                     DoOutOfSync(dt.Rows(i))
                 End If
                 ' Reached for any Record_State, including one that matches none of the three
@@ -716,6 +716,6 @@ Public Class PortDetail
         Dim dt As DataTable = p_modelState.GetValueFromHash(Of DataSet)("DataSet").Tables(0)
         ' Only the caption changes. The column is still read and written under its PortName
         ' field name.
-        dt.Columns(schPortDetail.Fn(SchemaLibrary.PortDetail.Fields.PortName, False)).Caption = "Port Pattern"
+        dt.Columns(schPortDetail.Fn(SchemaLibrary.PortDetail.Fields.Port_Name, False)).Caption = "Port Pattern"
     End Sub
 End Class

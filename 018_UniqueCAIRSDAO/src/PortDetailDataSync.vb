@@ -17,8 +17,8 @@ Public Class PortDetailDataSync
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim DAO As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.PortDetailDataSync, "PortDetailDataSync")
-        DAO.ParentGuidFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
-        DAO.DeleteFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
+        DAO.ParentGuidFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
+        DAO.DeleteFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
         DAO.SourceSchema = New Unique.CAIRS.Common.Schema.PortDetailDataSync
         DAO.Displays.InsertUpdate = "PortDetailDataSync.InsertUpdate"
         DAO.Displays.List = "PortDetailDataSync.List"
@@ -60,6 +60,6 @@ Public Class PortDetailDataSync
     ''' </summary>
     Protected Overrides Sub AddAdditionalSearchCriteria(ByVal projectGuid As Guid, ByVal cmdBldr As Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder, ByVal searchText As String, ByVal notInSwitch As Boolean)
         'Only searches by port designation
-        cmdBldr.AddSQLExpression(PortDetail.Fields.Port_Designation_Type.ToString, "=", searchText, DbType.String)
+        cmdBldr.AddSQLExpression(Common.Schema.PortDetail.Fields.Port_Designation_Type.ToString, "=", searchText, DbType.String)
     End Sub
 End Class

@@ -30,9 +30,9 @@ Public Class PortGroup
     Private Shared Function Settings() As DAOBaseHelper
         Dim Hlpr As New DAOBaseHelper("Port Group", DAOBaseHelper.Options.None)
 
-        Hlpr.PrimarySortField = Schema.PortGroup.Fields.GRP_NAME.ToString
+        Hlpr.PrimarySortField = Schema.PortGroup.Fields.Port_Group_Name.ToString
         ' Port groups are children of a switch record, linked by SW_TABLE_GUID.
-        Hlpr.ParentGuidFieldName = Schema.PortGroup.Fields.SW_TABLE_GUID.ToString
+        Hlpr.ParentGuidFieldName = Schema.PortGroup.Fields.SwitchGUID.ToString
         Hlpr.SourceSchema = New Schema.PortGroup
 
         Hlpr.Actions.SelectKey = "PortGroup.SELECT"
@@ -142,7 +142,7 @@ Public Class PortGroup
         End If
 
         If hlprSwitch.Values.PortHASUSummaryPrefixLength > hlprSwitch.Values.PortHASUSummaryDetailPrefixLength Then
-            Throw New UniqueException(String.Concat("Before running this report, set the ", Replace(schSwitch.Fn(Schema.Switch.Fields.HAS_U_DETAIL_PREFIX_LEN), "_", " "), " to a value greater than the value of the ", Replace(schSwitch.Fn(Schema.Switch.Fields.HAS_U_PREFIX_LEN), "_", " "), " field in the related switch record."))
+            Throw New UniqueException(String.Concat("Before running this report, set the ", Replace(schSwitch.Fn(Schema.Switch.Fields.Port_HASU_Summary_Detail_Prefix_Length), "_", " "), " to a value greater than the value of the ", Replace(schSwitch.Fn(Schema.Switch.Fields.HAS_U_PREFIX_LEN), "_", " "), " field in the related switch record."))
         End If
 
         Return hlprSwitch.Values.PortHASUSummaryDetailPrefixLength
@@ -153,7 +153,7 @@ Public Class PortGroup
         Dim hlprDao As New DAOHelper
         Dim columnHouseNumber As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.HouseNumber)
         Dim columnSWName As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.SWTable_GUID)
-        Dim columnIsAvailable As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.Is_Available)
+        Dim columnIsAvailable As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.Available)
 
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(hlprDao)
 
@@ -224,7 +224,7 @@ Public Class PortGroup
         If tbl IsNot Nothing Then
             ' The switch column is shown and the ratio column is formatted as a percentage.
             Common.Display.Properties.ColumnVisible(tbl.Columns(columnSWName)) = True
-            Common.Display.Properties.ColumnDataFormat(tbl.Columns(detail.FnTotalAvailablePercent)) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.Percent
+            Common.Display.Properties.ColumnDataFormat(tbl.Columns(detail.FnTotalAvailablePercent)) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.Percentage
         End If
 
         Return tbl
@@ -263,9 +263,9 @@ Public Class PortGroup
         Dim Cmds As New DAOHelper.DAOCommandBuilder(hlprDao)
         Dim schPg As New Schema.PortGroup
         Cmds.AddRawSQLText("SELECT * FROM " & schPg.TableName & " WHERE ")
-        Cmds.AddSQLExpression(schPg.Fn(Schema.PortGroup.Fields.SW_TABLE_GUID), "=", siteguid, DbType.Guid)
+        Cmds.AddSQLExpression(schPg.Fn(Schema.PortGroup.Fields.SwitchGUID), "=", siteguid, DbType.Guid)
         Cmds.AddRawSQLText(" AND ")
-        Cmds.AddSQLExpression(schPg.Fn(Schema.PortGroup.Fields.PORT_GROUP_TABLE_GUID), "=", groupguid, DbType.Guid)
+        Cmds.AddSQLExpression(schPg.Fn(Schema.PortGroup.Fields.GUID), "=", groupguid, DbType.Guid)
         Dac.SelectCommand = Cmds.BuildDbCommand(True)
         ' Fill opens and closes the connection itself when it is closed.
         Dac.SelectCommand.Connection = Con
@@ -288,7 +288,7 @@ Public Class PortGroup
         ' Group names must be unique within a switch in the listed data. This is a unique
         ' constraint, not a primary key. Adding it throws if the loaded rows already repeat a
         ' name, and later edits that repeat one raise a constraint error.
-        ds.Tables("PortGroup").Constraints.Add("UniqueNameConstraint", New DataColumn() {ds.Tables("PortGroup").Columns(Schema.PortGroup.Fields.SW_TABLE_GUID.ToString), ds.Tables("PortGroup").Columns(Schema.PortGroup.Fields.GRP_NAME.ToString)}, False)
+        ds.Tables("PortGroup").Constraints.Add("UniqueNameConstraint", New DataColumn() {ds.Tables("PortGroup").Columns(Schema.PortGroup.Fields.SwitchGUID.ToString), ds.Tables("PortGroup").Columns(Schema.PortGroup.Fields.Port_Group_Name.ToString)}, False)
 
     End Sub
 
@@ -307,13 +307,13 @@ Public Class PortGroup
         Dim Cmds As New DAOHelper.DAOCommandBuilder(hlprDao)
         Cmds.AddRawSQLText("SELECT * From " & schPm.TableName)
         Cmds.AddRawSQLText(" WHERE ")
-        Cmds.AddRawSQLText(schPm.Fn(Schema.PortDetail.Fields.PORT_GROUP_TABLE_GUID))
+        Cmds.AddRawSQLText(schPm.Fn(Schema.PortDetail.Fields.PortGroupGUID))
         Cmds.AddRawSQLText(" IN ( ")
         ' This subquery selects by the same "GUID" value that GetPortGroup used for the
         ' groups, so members line up with the listed groups.
-        Cmds.AddRawSQLText("SELECT " & schPg.Fn(Schema.PortGroup.Fields.PORT_GROUP_TABLE_GUID) & " From " & schPg.TableName)
+        Cmds.AddRawSQLText("SELECT " & schPg.Fn(Schema.PortGroup.Fields.GUID) & " From " & schPg.TableName)
         Cmds.AddRawSQLText(" WHERE ")
-        Cmds.AddSQLExpression(schPg.Fn(Schema.PortGroup.Fields.SW_TABLE_GUID), "=", pguid, DbType.Guid)
+        Cmds.AddSQLExpression(schPg.Fn(Schema.PortGroup.Fields.SwitchGUID), "=", pguid, DbType.Guid)
         Cmds.AddRawSQLText(" )")
         Cmds.AddRawSQLText(" Order By " & schPm.Fn(Schema.PortDetail.Fields.PortCID))
         Dac.SelectCommand = Cmds.BuildDbCommand(True)
@@ -326,8 +326,8 @@ Public Class PortGroup
             ' The relation joins each group to its member ports by PORT_GROUP_TABLE_GUID. By
             ' default it also adds constraints, so group GUIDs must be unique and every
             ' member's group GUID must exist in the group table, or Add throws.
-            ds.Relations.Add(PORT_GROUPMEM_TABLE, ds.Tables(PORT_GROUP_TABLE).Columns(schPg.Fn(Schema.PortGroup.Fields.PORT_GROUP_TABLE_GUID)),
-                             ds.Tables(PORT_GROUPMEM_TABLE).Columns(schPm.Fn(Schema.PortDetail.Fields.PORT_GROUP_TABLE_GUID)))
+            ds.Relations.Add(PORT_GROUPMEM_TABLE, ds.Tables(PORT_GROUP_TABLE).Columns(schPg.Fn(Schema.PortGroup.Fields.GUID)),
+                             ds.Tables(PORT_GROUPMEM_TABLE).Columns(schPm.Fn(Schema.PortDetail.Fields.PortGroupGUID)))
         End If
 
         p_modelState.HashTable.Add("DataSet", ds)
@@ -344,9 +344,9 @@ Public Class PortGroup
         ' CByte throws an overflow error for values outside 0 to 255.
         Dim category As Schema.PortDetail.CardType = CByte(modState.HashTable("Category"))
 
-        Dim search As New Unique.Utilities.Search.Group(SearchOperator.And_Op)
-        search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortGroup.Fields.SW_TABLE_GUID.ToString, "=", switchGuid, DbType.Guid))
-        search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortGroup.Fields.SITE_TABLE_GUID.ToString, "=", siteGuid, DbType.Guid))
+        Dim search As New Unique.Utilities.Search.Group(SearchOperator.[AND])
+        search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid))
+        search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortGroup.Fields.SiteGUID.ToString, "=", siteGuid, DbType.Guid))
         ' Card category filtering is built elsewhere against the view's Port_CID and
         ' For_Shelf_Card columns.
         search.AddGroupToSearch(PortAvailableBySwitchAndSite.CardTypeSearchByCategory(category, Schema.View.PortGroupBySiteAndSwitch.Fields.Port_CID.ToString, Schema.View.PortGroupBySiteAndSwitch.Fields.For_Shelf_Card.ToString))
@@ -393,9 +393,9 @@ Public Class PortGroup
 
     Friend Shared Function ListPortGroupsBySwitch(ByVal switchGuid As Guid, ByVal daoHelper As DAOHelper) As Hashtable
         Dim strSQL As New DAOHelper.DAOCommandBuilder(daoHelper)
-        strSQL.AddRawSQLText("SELECT " & Schema.PortGroup.Fields.PORT_GROUP_TABLE_GUID.ToString & "," & Schema.PortGroup.Fields.GRP_NAME.ToString & " FROM ")
+        strSQL.AddRawSQLText("SELECT " & Schema.PortGroup.Fields.GUID.ToString & "," & Schema.PortGroup.Fields.Port_Group_Name.ToString & " FROM ")
         strSQL.AddRawSQLText("PortGroup WHERE ")
-        strSQL.AddSQLExpression(Schema.PortGroup.Fields.SW_TABLE_GUID.ToString, "=", switchGuid, DbType.Guid)
+        strSQL.AddSQLExpression(Schema.PortGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
 
         ' The reader is disposed when the block exits, including on error.
         Using rdr As IDataReader = daoHelper.DB.ExecuteReader(strSQL.BuildDbCommand(True))

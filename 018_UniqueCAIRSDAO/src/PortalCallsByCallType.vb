@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CoreBase.ActionBase
 Imports Unique.Utilities
 Imports Unique.Utilities.Search
@@ -35,8 +36,8 @@ Public Class PortalCallsByCallType
 		dbh.PrimarySortField = View.PortalCallsByCallType.Fields.ChargeType.ToString()
 		dbh.SourceSchema = New View.PortalCallsByCallType()
 		' Insert/update uses the list key as well, so no separate edit display exists.
-		dbh.Displays.InsertUpdate = Keys.PortalCallsByCallType.ListKey
-		dbh.Displays.List = Keys.PortalCallsByCallType.ListKey
+		dbh.Displays.InsertUpdate = Keys.PortalCallsByCallType.List
+		dbh.Displays.List = Keys.PortalCallsByCallType.List
 
 		Return dbh
 	End Function
@@ -118,14 +119,14 @@ Public Class PortalCallsByCallType
 		Dim toDate As DateTime = Convert.ToDateTime(modelState.HashTable.Item(Search.PortalCallTypesForManager.ToDate).ToString())
 
 		Dim sc As New View.PortalCallTypesForManager()
-		Dim grpSearch As New Search.Group(SearchOperator.andOp)
+		Dim grpSearch As New Search.Group(SearchOperator.[AND])
 		' All three conditions are ANDed. Both dates are compared with "=" against additional
 		' fields, not used as a range.
 		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.SubscriberGuid), "=", subscriberGUID, Data.DbType.Guid))
-		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.FromDate), "=", fromDate, Data.DbType.DateTime))
-		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.ToDate), "=", toDate, Data.DbType.DateTime))
+		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
+		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
 
-		DoList(modelState, grpSearch, Keys.PortalCallTypesForManager.ListKey)
+		DoList(modelState, grpSearch, Keys.PortalCallTypesForManager.List, Nothing)
 	End Sub
 
 	''' <summary>
@@ -138,12 +139,12 @@ Public Class PortalCallsByCallType
 		Dim toDate As DateTime = Convert.ToDateTime(modelState.HashTable.Item(Search.PortalCallTypesForManager.ToDate).ToString())
 
 		Dim sc As New View.PortalCallTypesForManager()
-		Dim grpSearch As New Search.Group(SearchOperator.andOp)
+		Dim grpSearch As New Search.Group(SearchOperator.[AND])
 		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.BacGuid), "=", bacGUID, Data.DbType.Guid))
-		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.FromDate), "=", fromDate, Data.DbType.DateTime))
-		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.ToDate), "=", toDate, Data.DbType.DateTime))
+		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
+		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
 
-		DoList(modelState, grpSearch, Keys.PortalCallTypesForManager.ListWithAccountKey)
+		DoList(modelState, grpSearch, Keys.PortalCallTypesForManager.ListWithAccountGuid, Nothing)
 	End Sub
 
 #End Region

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CoreBase.ActionBase
 Imports Unique.Utilities
 Imports Unique.Utilities.Search
@@ -36,8 +37,8 @@ Public Class PortalCallsByExtension
 		dbh.PrimarySortField = View.PortalCallsByExtension.Fields.CallDirection.ToString()
 		dbh.SourceSchema = New View.PortalCallsByExtension()
 		' Insert/update points at the list key; there is no edit display.
-		dbh.Displays.InsertUpdate = Keys.PortalCallsByExtension.ListKey
-		dbh.Displays.List = Keys.PortalCallsByExtension.ListKey
+		dbh.Displays.InsertUpdate = Keys.PortalCallsByExtension.List
+		dbh.Displays.List = Keys.PortalCallsByExtension.List
 
 		Return dbh
 	End Function

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CoreBase.ActionBase
 Imports Unique.Utilities
 Imports Unique.Utilities.Search
@@ -40,8 +41,8 @@ Public Class PortalChargesOneTime
         dbh.PrimarySortField = EquipmentServiceBilledOneTime.Fields.AccountCode.ToString()
         dbh.SecondarySortField = EquipmentServiceBilledOneTime.Fields.TelephoneNumber.ToString()
         dbh.SourceSchema = New EquipmentServiceBilledOneTime()
-        dbh.Displays.InsertUpdate = Keys.PortalChargesOneTime.ListKey
-        dbh.Displays.List = Keys.PortalChargesOneTime.ListKey
+        dbh.Displays.InsertUpdate = Keys.PortalChargesOneTime.List
+        dbh.Displays.List = Keys.PortalChargesOneTime.List
 
         Return dbh
     End Function
@@ -61,8 +62,8 @@ Public Class PortalChargesOneTime
         Dim dtEquip As Data.DataTable
         ' Captions are set before the empty check, so a result with no rows still shows the
         ' renamed headers.
-        If ds.Tables.Contains(EquipmentServiceBilledOneTime.TableName) Then
-            dtEquip = ds.Tables(EquipmentServiceBilledOneTime.TableName)
+        If ds.Tables.Contains(Common.Schema.EquipmentServiceBilledOneTime.TblName) Then
+            dtEquip = ds.Tables(Common.Schema.EquipmentServiceBilledOneTime.TblName)
             UpdateCaptionsForOneTimeCharges(dtEquip)
         End If
 
@@ -76,8 +77,8 @@ Public Class PortalChargesOneTime
 
         ' Action date displays as a date, and the charge amount (named through FnChargeAmount,
         ' not the Fields enum) as currency.
-        Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.Fn(EquipmentServiceBilledOneTime.Fields.ActionDate))) = Binding.ADONet.Properties.DataFormat.FormatDate
-        Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.FnChargeAmount)) = Binding.ADONet.Properties.DataFormat.FormatCurrency
+        Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.Fn(EquipmentServiceBilledOneTime.Fields.ActionDate))) = Binding.ADONet.Properties.DataFormat.ShortDate
+        Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.FnChargeAmount)) = Binding.ADONet.Properties.DataFormat.Currency
 
     End Sub
 
@@ -231,11 +232,11 @@ Public Class PortalChargesOneTime
         Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeSummary
-        Dim searchGrp As New Group(SearchOperator.andOp)
+        Dim searchGrp As New Group(SearchOperator.[AND])
         searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.SubscriberGuid), "=", subscriberGUID, Data.DbType.Guid))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.FromDate), "=", fromDate, Data.DbType.DateTime))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.ToDate), "=", toDate, Data.DbType.DateTime))
-        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeSummary.ListKey)
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
+        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeSummary.List, Nothing)
 
     End Sub
 
@@ -249,11 +250,11 @@ Public Class PortalChargesOneTime
         Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeSummary
-        Dim searchGrp As New Group(SearchOperator.andOp)
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.AccountGuid), "=", accountGUID, Data.DbType.Guid))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.FromDate), "=", fromDate, Data.DbType.DateTime))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.ToDate), "=", toDate, Data.DbType.DateTime))
-        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeSummary.ListWithAccountKey)
+        Dim searchGrp As New Group(SearchOperator.[AND])
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.BillingAccountGUID), "=", accountGUID, Data.DbType.Guid))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeSummary.Fields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
+        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeSummary.ListWithAccountGuid, Nothing)
     End Sub
 
     ''' <summary>
@@ -262,9 +263,9 @@ Public Class PortalChargesOneTime
     Private Sub Do_GetOneTimeChargesDetail(ByVal p_modelState As ModelState)
         Dim billingPeriodGUID As Guid = New Guid(p_modelState.HashTable.Item(Search.PortalOneTimeChargeDetail.SearchByID).ToString())
         Dim sc As New PortalOneTimeChargeDetail
-        Dim searchGrp As New Group(SearchOperator.andOp)
+        Dim searchGrp As New Group(SearchOperator.[AND])
         searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalOneTimeChargeDetail.Fields.BillingPeriodGuid), "=", billingPeriodGUID, Data.DbType.Guid))
-        DoList(p_modelState, searchGrp, Keys.PortalOneTimeChargeDetail.ListKey)
+        DoList(p_modelState, searchGrp, Keys.PortalOneTimeChargeDetail.List, Nothing)
     End Sub
 
     ''' <summary>
@@ -276,11 +277,11 @@ Public Class PortalChargesOneTime
         Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeDetail
-        Dim searchGrp As New Group(SearchOperator.andOp)
+        Dim searchGrp As New Group(SearchOperator.[AND])
         searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.SubscriberGuid), "=", subsAcctGuid, Data.DbType.Guid))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.FromDate), "=", fromDate, Data.DbType.DateTime))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.ToDate), "=", toDate, Data.DbType.DateTime))
-        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeDetail.ListKey)
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
+        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeDetail.List, Nothing)
     End Sub
 
     Private Sub Do_GetOneTimeChargesDetailForShowAll(ByVal p_modelState As ModelState)
@@ -289,11 +290,11 @@ Public Class PortalChargesOneTime
         Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeDetail
-        Dim searchGrp As New Group(SearchOperator.andOp)
+        Dim searchGrp As New Group(SearchOperator.[AND])
         searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.BACGuid), "=", bacGuid, Data.DbType.Guid))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.FromDate), "=", fromDate, Data.DbType.DateTime))
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.ToDate), "=", toDate, Data.DbType.DateTime))
-        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeDetail.ListWithAccountKey)
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
+        DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeDetail.ListWithAccountGuid, Nothing)
     End Sub
 
     ''' <summary>

@@ -55,7 +55,7 @@ Partial Public Class PortalChargesRecurring
 
         ' Column formats are applied only when the data set has rows; with no rows the method
         ' ends here.
-        If IsDatasetWithRows(ds) = False Then Exit Sub
+        If Utilities.ADOMod.IsDatasetWithRows(ds) = False Then Exit Sub
 
         Dim equipSchema As New EquipmentServiceBilledRecurring
         Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount))) = DataFormat.Integer
@@ -162,7 +162,7 @@ Partial Public Class PortalChargesRecurring
 
         subschema = New PortalTCORecurringChargeSummary()
 
-        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.AndOp)
+        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
         criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.ServiceCustomerGUID), "=", subscrGUID, DbType.Guid))
         ' Convert.ToDateTime parses with the current culture and throws if the text is not a
@@ -186,7 +186,7 @@ Partial Public Class PortalChargesRecurring
 
         subschema = New PortalTCORecurringChargeSummary()
 
-        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.AndOp)
+        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
         criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.AccountGUID), "=", accGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
@@ -208,9 +208,9 @@ Partial Public Class PortalChargesRecurring
 
         equipschema = New PortalRecurringChargeDetail
 
-        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.AndOp)
+        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(equipschema.Fn(PortalRecurringChargeDetail.Fields.BillingHistoryGUID), "=", detailGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(equipschema.Fn(PortalRecurringChargeDetail.Fields.BilledHistoryGUID), "=", detailGUID, DbType.Guid))
 
         DoList(p_modelState, criteria, "PortalRecurringChargeDetail.List", String.Empty, Nothing)
 
@@ -226,7 +226,7 @@ Partial Public Class PortalChargesRecurring
 
         schema = New PortalTCORecurringChargeDetail()
 
-        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.AndOp)
+        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
         criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.ServiceCustomerGUID), "=", servicecustomerGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
@@ -247,7 +247,7 @@ Partial Public Class PortalChargesRecurring
 
         schema = New PortalTCORecurringChargeDetail()
 
-        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.AndOp)
+        Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
         criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.BillingHistoryGUID), "=", backGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())

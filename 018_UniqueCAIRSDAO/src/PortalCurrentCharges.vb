@@ -101,15 +101,15 @@ Public Class PortalCurrentCharges
     'Select
     '******************************
     cmdBuilder.AddRawSQLText("SELECT CONVERT(VARCHAR(25),")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.BillFromDate) & ",7) AS BillFromDate ")
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.Bill_From_Date) & ",7) AS BillFromDate ")
     cmdBuilder.AddCommaToSQLText()
 
     cmdBuilder.AddRawSQLText(" CONVERT(VARCHAR(25),")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.BillToDate) & ",7) As BillToDate ")
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.Bill_To_Date) & ",7) As BillToDate ")
     cmdBuilder.AddCommaToSQLText()
 
     cmdBuilder.AddRawSQLText(" CONVERT(VARCHAR(25),")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.DueDate) & ",7) As DueDate ")
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.Due_Date) & ",7) As DueDate ")
 
     'Part of sql statement
     '******************************
@@ -117,7 +117,7 @@ Public Class PortalCurrentCharges
 
     'WHERE:
     '******************************
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID), " = ", billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID), billedHistoryGuid, DbType.Guid, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.GUID), " = ", billedHistory.Fn(billedHistory.Fields.GUID), billedHistoryGuid, DbType.Guid, True)
 
     Return cmdBuilder.BuildDbCommand()
 
@@ -158,32 +158,32 @@ Public Class PortalCurrentCharges
     'Select
     '******************************
     cmdBuilder.AddRawSQLText("SELECT CONVERT(VARCHAR(25),")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.BillFromDate) & ",7) AS BillFromDate ")
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.Bill_From_Date) & ",7) AS BillFromDate ")
     cmdBuilder.AddCommaToSQLText()
 
     cmdBuilder.AddRawSQLText(" CONVERT(VARCHAR(25),")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.BillToDate) & ",7) As BillToDate ")
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.Bill_To_Date) & ",7) As BillToDate ")
     cmdBuilder.AddCommaToSQLText()
 
     cmdBuilder.AddRawSQLText(" CONVERT(VARCHAR(25),")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.DueDate) & ",7) As DueDate ")
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.Due_Date) & ",7) As DueDate ")
 
     'Part of sql statement
     '******************************
     cmdBuilder.AddRawSQLText(" FROM " & billedHistory.TableName & " INNER JOIN ")
     cmdBuilder.AddRawSQLText(billingAccount.TableName & " ON ")
     ' This join only serves the filter on account GUID and adds no columns.
-    cmdBuilder.AddRawSQLText(billingAccount.Fn(billingAccount.Fields.AccountGUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.FKBillAcctGuid, True))
+    cmdBuilder.AddRawSQLText(billingAccount.Fn(billingAccount.Fields.GUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.BillingAccountGUID, True))
 
     'WHERE:
     '******************************
     cmdBuilder.AddRawSQLText(" WHERE ")
 
-    cmdBuilder.AddSQLExpression(billingAccount.Fn(billingAccount.Fields.AccountGUID, True), " = ", billingAccount.Fn(billingAccount.Fields.AccountGUID), billingAccountGuid, DbType.Guid, True)
+    cmdBuilder.AddSQLExpression(billingAccount.Fn(billingAccount.Fields.GUID, True), " = ", billingAccount.Fn(billingAccount.Fields.GUID), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BillFromDate, True), " = ", billedHistory.Fn(billedHistory.Fields.BillFromDate), billFromDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.Bill_From_Date, True), " = ", billedHistory.Fn(billedHistory.Fields.Bill_From_Date), billFromDate, DbType.DateTime, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BillToDate, True), " = ", billedHistory.Fn(billedHistory.Fields.BillToDate), billToDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.Bill_To_Date, True), " = ", billedHistory.Fn(billedHistory.Fields.Bill_To_Date), billToDate, DbType.DateTime, True)
 
     Return cmdBuilder.BuildDbCommand()
 
@@ -236,18 +236,18 @@ Public Class PortalCurrentCharges
     '******************************
     cmdBuilder.AddRawSQLText(" FROM " & chargesView.ViewName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billedHistory.TableName)
-    cmdBuilder.AddRawSQLText(" ON " & chargesView.Fn(chargesView.Fields.BillSummaryGuid, False) & " = " & billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID, True))
+    cmdBuilder.AddRawSQLText(" ON " & chargesView.Fn(chargesView.Fields.BillSummaryGuid, False) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billingAccount.TableName)
-    cmdBuilder.AddRawSQLText(" ON " & billingAccount.Fn(billingAccount.Fields.AccountGUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.FKBillAcctGuid, True))
+    cmdBuilder.AddRawSQLText(" ON " & billingAccount.Fn(billingAccount.Fields.GUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.BillingAccountGUID, True))
 
     'WHERE:
     '******************************
     cmdBuilder.AddRawSQLText(" WHERE ")
     ' The strict "<" leaves out the period that starts on billFromDate, so the current period is
     ' never counted as a previous one.
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BillFromDate, True), " < ", billedHistory.Fn(billedHistory.Fields.BillFromDate), billFromDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.Bill_From_Date, True), " < ", billedHistory.Fn(billedHistory.Fields.Bill_From_Date), billFromDate, DbType.DateTime, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(billingAccount.Fn(billingAccount.Fields.AccountGUID, True), " = ", billingAccount.Fn(billingAccount.Fields.AccountGUID), billingAccountGuid, DbType.Guid, True)
+    cmdBuilder.AddSQLExpression(billingAccount.Fn(billingAccount.Fields.GUID, True), " = ", billingAccount.Fn(billingAccount.Fields.GUID), billingAccountGuid, DbType.Guid, True)
 
 
     Return cmdBuilder.BuildDbCommand()
@@ -292,10 +292,10 @@ Public Class PortalCurrentCharges
 
     'WHERE:
     '******************************
-    Dim parentGroup As New Search.Group(Search.SearchOperator.AND_Operator)
+    Dim parentGroup As New Search.Group(Search.SearchOperator.[AND])
     ' Only periods starting before billFromDate count, the same strict rule as in
     ' GetPreviousCharges.
-    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.BillFromDate), "<", billFromDate, DbType.DateTime))
+    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.Bill_From_Date), "<", billFromDate, DbType.DateTime))
     parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(chargesView.Fields.SubscriberGUID), "=", subscriberGuid, DbType.Guid))
     cmdBuilder.AddWhereClauseFromSearchGroup(parentGroup)
 
@@ -345,13 +345,13 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText(" FROM " & chargesView.ViewName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billedHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True) & " = " & billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
 
 
     'WHERE:
     '******************************
     cmdBuilder.AddRawSQLText(" WHERE ")
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID, True), " = ", billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID), billedHistoryGuid, DbType.Guid, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.GUID, True), " = ", billedHistory.Fn(billedHistory.Fields.GUID), billedHistoryGuid, DbType.Guid, True)
 
 
     Return cmdBuilder.BuildDbCommand()
@@ -395,9 +395,9 @@ Public Class PortalCurrentCharges
 
     'WHERE:
     '******************************
-    Dim parentGroup As New Search.Group(Search.SearchOperator.AND_Operator)
-    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.BillFromDate), "=", billFromDate, DbType.DateTime))
-    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.BillFromDate), "=", billToDate, DbType.DateTime))
+    Dim parentGroup As New Search.Group(Search.SearchOperator.[AND])
+    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.Bill_From_Date), "=", billFromDate, DbType.DateTime))
+    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.Bill_From_Date), "=", billToDate, DbType.DateTime))
     parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(chargesView.Fields.SubscriberGUID), "=", subscriberGuid, DbType.Guid))
     cmdBuilder.AddWhereClauseFromSearchGroup(parentGroup)
 
@@ -452,19 +452,19 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText(" FROM " & chargesView.ViewName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billedHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True) & " = " & billedHistory.Fn(billedHistory.Fields.BilledHistoryGUID, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.FKBillAcctGuid, True) & " = " & billingAccount.Fn(billingAccount.Fields.AccountGUID, True))
+    cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.BillingAccountGUID, True) & " = " & billingAccount.Fn(billingAccount.Fields.GUID, True))
 
     'WHERE:
     '******************************
     cmdBuilder.AddRawSQLText(" WHERE ")
-    cmdBuilder.AddSQLExpression(billingAccount.Fn(billingAccount.Fields.AccountGUID, True), " = ", billingAccount.Fn(billingAccount.Fields.AccountGUID), billingAccountGuid, DbType.Guid, True)
+    cmdBuilder.AddSQLExpression(billingAccount.Fn(billingAccount.Fields.GUID, True), " = ", billingAccount.Fn(billingAccount.Fields.GUID), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BillFromDate, True), " = ", billedHistory.Fn(billedHistory.Fields.BillFromDate), billFromDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.Bill_From_Date, True), " = ", billedHistory.Fn(billedHistory.Fields.Bill_From_Date), billFromDate, DbType.DateTime, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.BillToDate, True), " = ", billedHistory.Fn(billedHistory.Fields.BillToDate), billToDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(billedHistory.Fn(billedHistory.Fields.Bill_To_Date, True), " = ", billedHistory.Fn(billedHistory.Fields.Bill_To_Date), billToDate, DbType.DateTime, True)
 
     Return cmdBuilder.BuildDbCommand()
 

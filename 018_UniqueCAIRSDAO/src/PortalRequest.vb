@@ -158,7 +158,7 @@ Public Class PortalRequest : Inherits DAOBase
     ' Both the GUID and the close date are required and must already be typed as Guid and Date.
     ' ReturnValue receives the affected-row count.
     Dim GUID As Guid = CType(p_modelState.HashTable(timpViewModel.Fn(ViewModel.WorkProjectFullApprovalList.Fields.Guid)), Guid)
-    Dim ClosedDate As Date = CType(p_modelState.HashTable(timpViewModel.Fn(ViewModel.WorkProjectFullApprovalList.Fields.ProjectCloseDate)), Date)
+    Dim ClosedDate As Date = CType(p_modelState.HashTable(timpViewModel.Fn(ViewModel.WorkProjectFullApprovalList.Fields.Close_Date)), Date)
 
     Dim timpDAOHelper As New DAOHelper
     Dim builder As New DAOHelper.DAOCommandBuilder(timpDAOHelper)
@@ -166,7 +166,7 @@ Public Class PortalRequest : Inherits DAOBase
     builder.AddRawSQLText("UPDATE ")
     builder.AddRawSQLText(timpViewModel.ViewName)
     builder.AddRawSQLText(" SET ")
-    builder.AddSQLExpression(timpViewModel.Fn(ViewModel.WorkProjectFullApprovalList.Fields.ProjectCloseDate), "=", ClosedDate, DbType.Date)
+    builder.AddSQLExpression(timpViewModel.Fn(ViewModel.WorkProjectFullApprovalList.Fields.Close_Date), "=", ClosedDate, DbType.Date)
     builder.AddRawSQLText(" WHERE ")
     builder.AddSQLExpression(timpViewModel.Fn(ViewModel.WorkProjectFullApprovalList.Fields.Guid), "=", GUID, DbType.Guid)
 
@@ -200,7 +200,7 @@ Public Class PortalRequest : Inherits DAOBase
           timpBuilder.AddRawSQLText("UPDATE ")
           timpBuilder.AddRawSQLText(timpProject.TableName)
           timpBuilder.AddRawSQLText(" SET ")
-          timpBuilder.AddSQLExpression(timpProject.Fn(UL.WorkProject.Fields.ProjectCloseDate), "=", DBNull.Value, DbType.DateTime)
+          timpBuilder.AddSQLExpression(timpProject.Fn(UL.WorkProject.Fields.Project_Close_Date), "=", DBNull.Value, DbType.DateTime)
           timpBuilder.AddRawSQLText(" WHERE ")
           timpBuilder.AddSQLExpression(timpProject.Fn(UL.WorkProject.Fields.Guid), "=", timpGUID, DbType.Guid)
 
@@ -227,14 +227,14 @@ Public Class PortalRequest : Inherits DAOBase
   End Sub
 
   Private Sub DoListCurrentOrHistory(p_modelState As ModelState, ByVal getHistory As Boolean)
-    Dim group As New Unique.Utilities.Search.Group(Search.SearchOperator.AnySearchOperator)
+    Dim group As New Unique.Utilities.Search.Group(Search.SearchOperator.[OR])
     Dim schema As New ViewModel.WorkProjectFullApprovalStatus()
     ' History means the close date is set, and current means it is NULL. Closing or reopening a
     ' project moves it between the two lists.
     If getHistory Then
-      group.AddItemToSearch(New Search.Item(schema.Fn(ViewModel.WorkProjectFullApprovalStatus.Fields.ProjectCloseDate), " IS NOT ", DBNull.Value, DbType.DateTime))
+      group.AddItemToSearch(New Search.Item(schema.Fn(ViewModel.WorkProjectFullApprovalStatus.Fields.Close_Date), " IS NOT ", DBNull.Value, DbType.DateTime))
     Else
-      group.AddItemToSearch(New Search.Item(schema.Fn(ViewModel.WorkProjectFullApprovalStatus.Fields.ProjectCloseDate), " IS ", DBNull.Value, DbType.DateTime))
+      group.AddItemToSearch(New Search.Item(schema.Fn(ViewModel.WorkProjectFullApprovalStatus.Fields.Close_Date), " IS ", DBNull.Value, DbType.DateTime))
     End If
 
     MyBase.DoList(p_modelState, group, Nothing)
@@ -251,10 +251,10 @@ Public Class PortalRequest : Inherits DAOBase
 
     ' Project numbers are compared by equality, so the dataset may hold zero, one or several
     ' rows.
-    Dim projectNum As String = CType(p_modelState.HashTable(timpSchema.Fn(UL.WorkProject.Fields.ProjectNumber)), String)
+    Dim projectNum As String = CType(p_modelState.HashTable(timpSchema.Fn(UL.WorkProject.Fields.General_Order_Number)), String)
 
     timpBuilder.AddRawSQLText("SELECT * FROM " & timpSchema.TableName & " WHERE ")
-    timpBuilder.AddSQLExpression(timpSchema.Fn(UL.WorkProject.Fields.ProjectNumber), "=", projectNum, DbType.String)
+    timpBuilder.AddSQLExpression(timpSchema.Fn(UL.WorkProject.Fields.General_Order_Number), "=", projectNum, DbType.String)
 
     Dim cmd = timpBuilder.BuildDbCommand(True)
     Dim ds As DataSet = timpDAOHelper.DB.ExecuteDataSet(cmd)
@@ -279,8 +279,8 @@ Public Class PortalRequest : Inherits DAOBase
     Dim myProject As New UL.WorkProject
     Dim myGuid As Guid = GuidHelper.ObjectToGuid(row1(myProject.Fn(UL.WorkProject.Fields.Guid)))
     Dim myTcoSubs As Guid = GuidHelper.ObjectToGuid(row1(UL.WorkProject.Fields.ProjectTCOSubscribersGUID.ToString))
-    Dim myRegSubs As Guid = GuidHelper.ObjectToGuid(row1(UL.WorkProject.Fields.SubscribersGUID.ToString))
-    Dim mySubID As Guid = GuidHelper.ObjectToGuid(row1(UL.WorkProject.Fields.SubscriberMainGUID.ToString))
+    Dim myRegSubs As Guid = GuidHelper.ObjectToGuid(row1(UL.WorkProject.Fields.SubscriberGUID.ToString))
+    Dim mySubID As Guid = GuidHelper.ObjectToGuid(row1(UL.WorkProject.Fields.SubscriberGUID.ToString))
 
     ' Only create the order number for the AdditionalNotes incase the requester
     '  changes the order number.  Note that I do not pass in a order number from the field in this
@@ -307,7 +307,7 @@ Public Class PortalRequest : Inherits DAOBase
       If myRegSubs = Guid.Empty Then
         myRegSubs = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(timpDAOHelper, "SubscribersTCOResolved", ViewModel.SubscribersTCOResolved.AdditionalFields.SubscribersGUID.ToString, myTcoSubs, "GUID", False))
         If myRegSubs <> Guid.Empty Then
-          row1(UL.WorkProject.Fields.SubscribersGUID.ToString) = myRegSubs
+          row1(UL.WorkProject.Fields.SubscriberGUID.ToString) = myRegSubs
         End If
       End If
 
@@ -317,7 +317,7 @@ Public Class PortalRequest : Inherits DAOBase
       If mySubID = Guid.Empty Then
         mySubID = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(timpDAOHelper, "SubscriberMain", UL.SubscriberMain.Fields.OrganizationGUID.ToString, myTcoSubs, "GUID", False))
         If mySubID <> Guid.Empty Then
-          row1(UL.WorkProject.Fields.SubscriberMainGUID.ToString) = mySubID
+          row1(UL.WorkProject.Fields.SubscriberGUID.ToString) = mySubID
         End If
       End If
     End If
@@ -347,19 +347,19 @@ Public Class PortalRequest : Inherits DAOBase
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.RequestorMainGUID))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.ProjectDescription))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.Description))
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.DefaultManagerGUID))
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.DefaultFSL))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.WorkOrderCreatorGUID))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.CreatedByUserGUID))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.SubscriberMainGUID))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.SubscriberGUID))
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.ProjectTCOSubscribersGUID))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.SubscribersGUID))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.SubscriberGUID))
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.EnteredBy_SubscribersGUID))
       ThisBuilder.AddCommaToSQLText()
@@ -367,13 +367,13 @@ Public Class PortalRequest : Inherits DAOBase
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.TroubleticketNumber))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.ProjectNotes))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.Notes))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.RequestEnteredDate))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.Project_Open_Date))
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.NeedCompletedBy))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.ProjectCloseDate))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.Project_Close_Date))
       ThisBuilder.AddRawSQLText(") VALUES (")
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.Guid), row1(myProject.Fn(UL.WorkProject.Fields.Guid)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
@@ -381,19 +381,19 @@ Public Class PortalRequest : Inherits DAOBase
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.RequestorMainGUID), row1(myProject.Fn(UL.WorkProject.Fields.RequestorMainGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.ProjectDescription), row1(myProject.Fn(UL.WorkProject.Fields.ProjectDescription)), DbType.String)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.Description), row1(myProject.Fn(UL.WorkProject.Fields.Description)), DbType.String)
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.DefaultManagerGUID), row1(myProject.Fn(UL.WorkProject.Fields.DefaultManagerGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.DefaultFSL), row1(myProject.Fn(UL.WorkProject.Fields.DefaultFSL)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.WorkOrderCreatorGUID), row1(myProject.Fn(UL.WorkProject.Fields.WorkOrderCreatorGUID)), DbType.Guid)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.CreatedByUserGUID), row1(myProject.Fn(UL.WorkProject.Fields.CreatedByUserGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.SubscriberMainGUID), row1(myProject.Fn(UL.WorkProject.Fields.SubscriberMainGUID)), DbType.Guid)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.SubscriberGUID), row1(myProject.Fn(UL.WorkProject.Fields.SubscriberGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.ProjectTCOSubscribersGUID), row1(myProject.Fn(UL.WorkProject.Fields.ProjectTCOSubscribersGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.SubscribersGUID), row1(myProject.Fn(UL.WorkProject.Fields.SubscribersGUID)), DbType.Guid)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.SubscriberGUID), row1(myProject.Fn(UL.WorkProject.Fields.SubscriberGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.EnteredBy_SubscribersGUID), row1(myProject.Fn(UL.WorkProject.Fields.EnteredBy_SubscribersGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
@@ -401,13 +401,13 @@ Public Class PortalRequest : Inherits DAOBase
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.TroubleticketNumber), row1(myProject.Fn(UL.WorkProject.Fields.TroubleticketNumber)), DbType.String)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.ProjectNotes), row1(myProject.Fn(UL.WorkProject.Fields.ProjectNotes)), DbType.String)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.Notes), row1(myProject.Fn(UL.WorkProject.Fields.Notes)), DbType.String)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.RequestEnteredDate), row1(myProject.Fn(UL.WorkProject.Fields.RequestEnteredDate)), DbType.String)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.Project_Open_Date), row1(myProject.Fn(UL.WorkProject.Fields.Project_Open_Date)), DbType.String)
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.NeedCompletedBy), row1(myProject.Fn(UL.WorkProject.Fields.NeedCompletedBy)), DbType.Date)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.ProjectCloseDate), row1(myProject.Fn(UL.WorkProject.Fields.ProjectCloseDate)), DbType.Date)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.Project_Close_Date), row1(myProject.Fn(UL.WorkProject.Fields.Project_Close_Date)), DbType.Date)
       ThisBuilder.AddRawSQLText(")")
 
       Try
@@ -495,7 +495,7 @@ Public Class PortalRequest : Inherits DAOBase
 
     timpBuilder.AddRawSQLText("Update " & timpProject.TableName)
     timpBuilder.AddRawSQLText(" Set ")
-    timpBuilder.AddSQLExpression(timpProject.Fn(UL.WorkProject.Fields.ProjectCloseDate), "=", thisDay, DbType.Date)
+    timpBuilder.AddSQLExpression(timpProject.Fn(UL.WorkProject.Fields.Project_Close_Date), "=", thisDay, DbType.Date)
     timpBuilder.AddRawSQLText(" WHERE ")
     timpBuilder.AddSQLExpression(timpProject.Fn(UL.WorkProject.Fields.Guid), "=", p_ProjectGUID, DbType.Guid)
     Dim cmd = timpBuilder.BuildDbCommand(True)
@@ -533,7 +533,7 @@ Public Class PortalRequest : Inherits DAOBase
       ' The check fires only on an open-to-closed change: the row is modified, the new close
       ' date is set, and the original close date was empty. Changing an existing close date,
       ' clearing it, or adding a new row never triggers the check.
-      If Not ConvHelper.TryDate(myProj.DataRow(projList.SchemaRef.Fn(Common.Schema.WorkProject.Fields.ProjectCloseDate), DataRowVersion.Original)).HasValue Then
+      If Not ConvHelper.TryDate(myProj.DataRow(projList.SchemaRef.Fn(Common.Schema.WorkProject.Fields.Project_Close_Date), DataRowVersion.Original)).HasValue Then
         ThrowErrorOnRejectedPackagesInGeneralOrder(myProj)
       End If
     Next
@@ -562,7 +562,7 @@ Public Class PortalRequest : Inherits DAOBase
       ' A null scalar counts as 0, so a project with no packages may be closed.
       Dim packageCount = ConvHelper.TryInteger(DAOManager.ExecutionManager.ExecuteScalar(cmd), 0)
       If packageCount > 0 Then
-        Throw New UniqueException($"There are {packageCount.ToString} packages still open under the general order, {myProject.RequestNumber}.  The {StringManip.RemoveUnderscoresFromText(Common.Schema.WorkProject.Fields.ProjectCloseDate.ToString)} cannot be set until all sub-orders have been either closed/completed or cancelled.")
+        Throw New UniqueException($"There are {packageCount.ToString} packages still open under the general order, {myProject.RequestNumber}.  The {StringManip.RemoveUnderscoresFromText(Common.Schema.WorkProject.Fields.Project_Close_Date.ToString)} cannot be set until all sub-orders have been either closed/completed or cancelled.")
       End If
     End Using
 

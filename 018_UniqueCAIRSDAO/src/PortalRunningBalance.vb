@@ -75,9 +75,9 @@ Public Class PortalRunningBalance
                 ' SAC balance columns are hidden and generic captions are used. Otherwise the
                 ' mission-funded captions apply.
                 If TryBoolean(p_modelState.HashTable("AccountType")) = False Then ' Account Type = 0 for billing, 1 for MF
-                    ColumnVisible(.Columns(schema.View.PortalRunningBalance.Fields.REIMBURSABLE_STATEMENT_BALANCE.ToString()), True) = False
-                    ColumnVisible(.Columns(schema.View.PortalRunningBalance.Fields.SAC_CHARGE.ToString()), True) = False
-                    ColumnVisible(.Columns(schema.View.PortalRunningBalance.Fields.SAC_STATEMENT_BALANCE.ToString()), True) = False
+                    Common.Display.Properties.ColumnVisible(.Columns(schema.View.PortalRunningBalance.Fields.REIMBURSABLE_STATEMENT_BALANCE.ToString()), True) = False
+                    Common.Display.Properties.ColumnVisible(.Columns(schema.View.PortalRunningBalance.Fields.SAC_CHARGE.ToString()), True) = False
+                    Common.Display.Properties.ColumnVisible(.Columns(schema.View.PortalRunningBalance.Fields.SAC_STATEMENT_BALANCE.ToString()), True) = False
 
                     SetColumnCaptionIfColumnExists(result.Tables("PortalRunningBalance"), schema.View.PortalRunningBalance.Fields.REIMBURSABLE_CHARGE.ToString(), "Charge")
                     SetColumnCaptionIfColumnExists(result.Tables("PortalRunningBalance"), schema.View.PortalRunningBalance.Fields.PAYMENT_D.ToString(), "Payment")

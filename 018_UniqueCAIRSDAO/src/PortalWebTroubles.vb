@@ -24,13 +24,13 @@ Public Class PortalWebTroubles
 
         Dim s As New DAOBaseHelper(New Actions.PortalWebTroubles, "Trouble Tickets")
 
-        s.PrimaryKeyName = PortalTroubleHistoryList.Fields.TroubleId.ToString
-        s.SourceSchema = New PortalTroubleHistoryList
-        s.PrimarySortField = PortalTroubleHistoryList.Fields.LastUpdateDate.ToString & " DESC"
+        s.PrimaryKeyName = Common.Schema.View.PortalTroubleHistoryList.Fields.TroubleId.ToString
+        s.SourceSchema = New Common.Schema.View.PortalTroubleHistoryList
+        s.PrimarySortField = Common.Schema.View.PortalTroubleHistoryList.Fields.LastUpdateDate.ToString & " DESC"
 
         ' The list display also serves insert and update.
-        s.Displays.InsertUpdate = DisplayItems.PortalTroubleHistoryList.List
-        s.Displays.List = DisplayItems.PortalTroubleHistoryList.List
+        s.Displays.InsertUpdate = Common.Display.Keys.PortalTroubleHistoryList.List
+        s.Displays.List = Common.Display.Keys.PortalTroubleHistoryList.List
 
         Return s
 
@@ -43,10 +43,10 @@ Public Class PortalWebTroubles
 
         Select Case p_modelState.ActionKey
 
-            Case ActionsGeneric.PortalWebTroubles.ListHistory
+            Case Common.Actions.PortalWebTroubles.GetHistory
                 GetHistoryList(p_modelState)
 
-            Case ActionsGeneric.PortalWebTroubles.ListNonHistoryByOpenDate
+            Case Common.Actions.PortalWebTroubles.GetNonHistoryTroublesByOpenDate
                 GetNonHistoryTroublesByOpenDate(p_modelState)
 
             Case Else
@@ -75,7 +75,7 @@ Public Class PortalWebTroubles
 
         ' The DataSet created here is replaced by the query result below.
         Dim ds As New DataSet
-        Dim historyView As New PortalTroubleHistoryList
+        Dim historyView As New Common.Schema.View.PortalTroubleHistoryList
         Dim sg As Search.Group = p_modelState.HashTable.Item(ModelState.HashFields.SearchController_SearchGroup)
 
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
@@ -85,40 +85,40 @@ Public Class PortalWebTroubles
         ' The column list is built one field at a time. Every field except the last ends in a
         ' comma, so any added field must keep that pattern.
         bldr.AddRawSQLText(
-                        "SELECT " & historyView.Fn(PortalTroubleHistoryList.Fields.TroubleId) & ","
+                        "SELECT " & historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.TroubleId) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.TroubleName) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.TroubleName) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.TroubleCategory) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.TroubleCategory) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.TroubleStatus) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.TroubleStatus) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.OpenDate) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.OpenDate) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.LastUpdateUsersName) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.LastUpdateUsersName) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.LastUpdatedAction) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.LastUpdatedAction) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.ClosedDate) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.ClosedDate) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.ClosedCode) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.ClosedCode) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.ClosingCode) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.ClosingCode) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.CreationDate) & ","
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.CreationDate) & ","
                         )
         bldr.AddRawSQLText(
-                        historyView.Fn(PortalTroubleHistoryList.Fields.LastUpdateDate)
+                        historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.LastUpdateDate)
                         )
 
         bldr.AddRawSQLText(" FROM " & historyView.ViewName & " ")
@@ -127,7 +127,7 @@ Public Class PortalWebTroubles
         bldr.AddWhereClauseFromSearchGroup(sg, True)
 
         ' Orders by trouble status descending instead of the default last-update sort.
-        bldr.AddRawSQLText(" ORDER BY " & historyView.Fn(PortalTroubleHistoryList.Fields.TroubleStatus) & " DESC")
+        bldr.AddRawSQLText(" ORDER BY " & historyView.Fn(Common.Schema.View.PortalTroubleHistoryList.Fields.TroubleStatus) & " DESC")
 
         Dim cmd As System.Data.Common.DbCommand = bldr.BuildDbCommand(True)
 

@@ -57,7 +57,7 @@ Public Class PreventiveMaintenanceJobComponent
             ' The component definition for the given type supplies every table and field name
             ' that DoListComponents uses.
             Case "PreventiveMaintenanceJobComponent.LIST.Accounts"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Accounts)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Account)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.AS5300Phones"
@@ -65,15 +65,15 @@ Public Class PreventiveMaintenanceJobComponent
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.AuthCodes"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AuthCodes)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Auth_Code)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.CellPhones"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CellPhones)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Cell_Phone)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.Circuits"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Circuits)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Circuit)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.CiscoPhones"
@@ -81,19 +81,19 @@ Public Class PreventiveMaintenanceJobComponent
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.GeneralTasks"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.GeneralTasks)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.General)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.LandRadios"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.LandRadios)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Land_Radio)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.SetDevices"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.SetDevices)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Set_Device)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.Subscribers"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Subscribers)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Subscriber)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.Hardware"
@@ -101,11 +101,11 @@ Public Class PreventiveMaintenanceJobComponent
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.StandardSetDevice"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.StandardSetDevice)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Standard_Set_Device)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.BulkImportProject"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.BulkImportProject)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Bulk_Import_Project)
                 Return
 
 

@@ -144,12 +144,12 @@ FROM {sch.TableName}
                 Dim secondDSVisible As Boolean = False
                 If col.ColumnName = sch.Fn(Schema.WorkCenter.Fields.Description) Then
                     secondDSVisible = True
-                    set_ColumnReadOnly(col, True)
+                    Common.Display.Properties.ColumnReadOnly(col) = True
                 ElseIf col.ColumnName = "Selected" Then
                     secondDSVisible = True
                 End If
                 col.Caption = StringManip.RemoveUnderscoresFromText(col.ColumnName)
-                set_ColumnVisible(col, True, secondDSVisible)
+                Common.Display.Properties.ColumnVisible(col, True) = secondDSVisible
             Next
             p_modelState.HashTable("DataSet") = recSet
         End Using
@@ -219,7 +219,7 @@ SELECT {schAssoc.TableOrViewName}.{"GUID"},
         CONVERT(bit, CASE WHEN {schAssoc.TableOrViewName}.{"GUID"} IS NULL THEN 0 ELSE 1 END) AS {"Selected"}, 
         ISNULL({schAssoc.FnGrantSMAPermission(True)}, 0) AS {schAssoc.FnGrantSMAPermission()},
         {sch.TableName}.{"GUID"} AS {schAssoc.FnSwitchGUID()}, 
-        {sch.Fn(Schema.Switch.Fields.Name, True)} AS {sch.Fn(Schema.Switch.Fields.Name)} 
+        {sch.Fn(Schema.Switch.Fields.Switch_Name, True)} AS {sch.Fn(Schema.Switch.Fields.Switch_Name)} 
 FROM {sch.TableName} 
 	OUTER APPLY (
 		SELECT {schAssoc.TableOrViewName}.{"GUID"},
@@ -229,7 +229,7 @@ FROM {sch.TableName}
 		WHERE {schAssoc.TableOrViewName}.{schAssoc.FnProfileGUID()}=@RecordGUID 
             AND {schAssoc.TableOrViewName}.{schAssoc.FnSwitchGUID()} = {sch.TableName}.{"GUID"}
 	) AS {schAssoc.TableOrViewName}
- ORDER BY {sch.Fn(Schema.Switch.Fields.Name, True)}
+ ORDER BY {sch.Fn(Schema.Switch.Fields.Switch_Name, True)}
 ")
 
 
@@ -242,16 +242,16 @@ FROM {sch.TableName}
 
             For Each col As DataColumn In recTable.Columns
                 Dim secondDSVisible As Boolean = False
-                If col.ColumnName = sch.Fn(Schema.Switch.Fields.Name) Then
+                If col.ColumnName = sch.Fn(Schema.Switch.Fields.Switch_Name) Then
                     secondDSVisible = True
-                    set_ColumnReadOnly(col, True)
+                    Common.Display.Properties.ColumnReadOnly(col) = True
                 ElseIf col.ColumnName = schAssoc.FnGrantSMAPermission() Then
                     secondDSVisible = True
                 ElseIf col.ColumnName = "Selected" Then
                     secondDSVisible = True
                 End If
                 col.Caption = StringManip.RemoveUnderscoresFromText(col.ColumnName)
-                set_ColumnVisible(col, True, secondDSVisible)
+                Common.Display.Properties.ColumnVisible(col, True) = secondDSVisible
             Next
             p_modelState.HashTable("DataSet") = recSet
         End Using
@@ -336,13 +336,13 @@ FROM {sch.TableName}
         rowTarget(sch.Fn(Schema.Profile.Fields.GUID)) = newGUID
         ' Example: copying "Operators" makes "Copy of Operators". Copying "Operators" again
         ' fails until that copy is renamed.
-        Dim profileName As String = String.Concat("Copy of ", rowSource(sch.Fn(Schema.Profile.Fields.Name)).ToString)
-        rowTarget(sch.Fn(Schema.Profile.Fields.Name)) = profileName
+        Dim profileName As String = String.Concat("Copy of ", rowSource(sch.Fn(Schema.Profile.Fields.Profile_Name)).ToString)
+        rowTarget(sch.Fn(Schema.Profile.Fields.Profile_Name)) = profileName
         ' Only this added row is new in dtSource; the source row is left unchanged.
         dtSource.Rows.Add(rowTarget)
 
         Dim dHelper As New DAOHelper
-        Dim searchItemDupName As New Search.Item(sch.Fn(Schema.Profile.Fields.Name), "=", profileName, DbType.String)
+        Dim searchItemDupName As New Search.Item(sch.Fn(Schema.Profile.Fields.Profile_Name), "=", profileName, DbType.String)
         Dim searchGroup As New Search.Group
         searchGroup.AddItemToSearch(searchItemDupName)
         ' The check runs before anything is written, so a duplicate name leaves the database
@@ -482,20 +482,20 @@ FROM {sch.TableName}
         ' elsewhere in this class.
         modState.HashTable.Add("DataSet", menuAssocDataSet)
         Dim menuAssocDataTable = menuAssocDataSet.Tables(0)
-        set_ColumnVisible(menuAssocDataTable.Columns(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.ProfileGUID)), True, False)
-        set_ColumnVisible(menuAssocDataTable.Columns(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.SystemID)), True, False)
-        set_ColumnVisible(menuAssocDataTable.Columns(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.GUID)), True, False)
+        Common.Display.Properties.ColumnVisible(menuAssocDataTable.Columns(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.ProfileGUID)), True) = False
+        Common.Display.Properties.ColumnVisible(menuAssocDataTable.Columns(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.SystemID)), True) = False
+        Common.Display.Properties.ColumnVisible(menuAssocDataTable.Columns(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.GUID)), True) = False
 
         ' Only Boolean columns can be edited, also several at a time; every other column is
         ' read-only.
         For Each dCol As DataColumn In menuAssocDataTable.Columns
             Dim colType As Boolean = CBool(dCol.DataType Is GetType(Boolean))
-            set_ColumnMultiEditAllowed(dCol, colType)
-            set_ColumnReadOnly(dCol, Not colType)
+            Common.Display.Properties.ColumnMultiEditAllowed(dCol) = colType
+            Common.Display.Properties.ColumnReadOnly(dCol) = Not colType
         Next
         Dim fieldNameMenuItemKey As String = schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuItemNode)
         menuAssocDataTable.Columns(fieldNameMenuItemKey).Caption = "Menu Item Name"
-        set_ColumnIsDropdown(menuAssocDataTable.Columns(fieldNameMenuItemKey), True)
+        Common.Display.Properties.ColumnIsDropdown(menuAssocDataTable.Columns(fieldNameMenuItemKey)) = True
 
 
     End Sub	'Do_MenuAssocSelect
@@ -752,12 +752,12 @@ FROM {sch.TableName}
                 Dim sysDefaultTable As DataTable = displayAssistant.DisplayTable
                 'set display properties for default template
                 Dim schDispCust As New Schema.DisplayCustomization()
-                Dim fieldPos_ColumnName As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.FieldName)).Ordinal
+                Dim fieldPos_ColumnName As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
                 Dim fieldPos_DisplayPosition As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.DisplayPosition)).Ordinal
-                Dim fieldPos_Visible2User As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.VisibleToUser)).Ordinal
-                Dim fieldPos_columnwidth As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.ColumnWidth)).Ordinal
+                Dim fieldPos_Visible2User As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
+                Dim fieldPos_columnwidth As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
                 Dim fieldPos_readonly As Integer = sysDefaultTable.Columns(schDispCust.FnReadOnly).Ordinal
-                Dim fieldPos_HideInSearchDialog As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.HideInSearchDialog)).Ordinal
+                Dim fieldPos_HideInSearchDialog As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Hidden_In_Search)).Ordinal
                 '-- Step through the records in the table: default template       --
                 Dim dTableTarget As DataTable = dbDataSet.Tables(0)
                 ' Rows naming a column that the target table lacks are skipped. Visible,
@@ -770,11 +770,11 @@ FROM {sch.TableName}
                     Dim targetColumn As DataColumn = dTableTarget.Columns(colName)
                     '-- Set properties for the column  --
                     set_VisibleToUser(targetColumn, CBool(modRow.Item(fieldPos_Visible2User)))
-                    set_ColumnReadOnly(targetColumn, CBool(modRow.Item(fieldPos_readonly)))
+                    Common.Display.Properties.ColumnReadOnly(targetColumn) = CBool(modRow.Item(fieldPos_readonly))
                     If Not modRow.IsNull(fieldPos_columnwidth) Then
-                        set_ColumnWidth(targetColumn, CInt(modRow.Item(fieldPos_columnwidth)))
+                        Common.Display.Properties.ColumnWidth(targetColumn) = CInt(modRow.Item(fieldPos_columnwidth))
                     End If
-                    set_ColumnHiddenInSearch(targetColumn, CBool(modRow.Item(fieldPos_HideInSearchDialog)))
+                    Common.Display.Properties.ColumnHiddenInSearch(targetColumn) = CBool(modRow.Item(fieldPos_HideInSearchDialog))
                     Dim displayPosition As Integer = CInt(modRow.Item(fieldPos_DisplayPosition))
                     ' A position is applied only when it is below the column count. SetOrdinal
                     ' shifts the columns in between, so later rows can move columns placed
@@ -866,8 +866,8 @@ FROM {sch.TableName}
         If dc.DataType Is GetType(String) AndAlso dc.MaxLength > 0 Then
             newCC.MaxLength = dc.MaxLength
         End If
-        set_ColumnVisible(newCC, True, isVisible)
-        set_ColumnReadOnly(newCC, isReadOnly)
+        Common.Display.Properties.ColumnVisible(newCC, True) = isVisible
+        Common.Display.Properties.ColumnReadOnly(newCC) = isReadOnly
         Return newCC
     End Function
 

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CoreBase.ActionBase
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common.Schema
@@ -27,13 +28,13 @@ Public Class PublicOrganization
         Dim daoSettings As New DAOBaseHelper(m_actionClass, "Public Organization")
 
         daoSettings.SourceSchema = New Schema.PublicOrganization()
-        daoSettings.Displays.InsertUpdate = PublicOrganizationKeys.InsertUpdateKey
+        daoSettings.Displays.InsertUpdate = Display.Keys.PublicOrganization.InsertUpdate
         daoSettings.Displays.ListClass = m_actionClass.DisplayList
 
         'Assignment 
         daoSettings.BilledAssignmentAssocSchema = New Schema.BilledAssignmentPublicOrganizationAssoc
         ' The organization name is the field shown as the primary name of a billed assignment.
-        daoSettings.BilledAssignmentPrimaryNameField = Schema.PublicOrganization.Fields.Name.ToString()
+        daoSettings.BilledAssignmentPrimaryNameField = Schema.PublicOrganization.Fields.Public_Organization_Name.ToString()
 
         Return daoSettings
     End Function

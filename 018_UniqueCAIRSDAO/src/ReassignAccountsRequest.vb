@@ -314,7 +314,7 @@ Public Class ReassignAccountsRequest
         Dim billedAssignmentGuid As Guid = myPassInfo.BilledAssignmentGuid
         Dim schBilledAssignmentAssetsHistory As New BilledAssignmentAccounts
 
-        Dim sg As New Search.Group(Search.SearchOperator.None)
+        Dim sg As New Search.Group(Search.SearchOperator.[AND])
 
         sg.AddItemToSearch( _
             New Search.Item(schBilledAssignmentAssetsHistory.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID) _
@@ -386,7 +386,7 @@ Public Class ReassignAccountsRequest
         Public ReadBulkAssignedAccountChange As DbDataReader
         Public BulkValues As BulkAccountReassignment.FieldValueClass
 
-        Private m_schBulkAssignedAccountChangeView As New BulkAssignedAccountChange
+        Private m_schBulkAssignedAccountChangeView As New Common.Schema.View.BulkAssignedAccountChange
 
         Public Sub New(ByVal p_base As DAOBase)
             m_billDateHelper = New SystemHelper.Accounting.LastBillDateHelper(p_base)
@@ -404,7 +404,7 @@ Public Class ReassignAccountsRequest
         ''' </summary>
         Public ReadOnly Property BilledAssignmentGuid() As Guid
             Get
-                Dim fieldBilledAssignmentGuid As String = m_schBulkAssignedAccountChangeView.Fn(BulkAssignedAccountChange.Fields.BilledAssignmentGUID)
+                Dim fieldBilledAssignmentGuid As String = m_schBulkAssignedAccountChangeView.Fn(Common.Schema.View.BulkAssignedAccountChange.Fields.BilledAssignmentGUID)
                 Return GuidHelper.ObjectToGuid(ReadBulkAssignedAccountChange(fieldBilledAssignmentGuid))
             End Get
         End Property

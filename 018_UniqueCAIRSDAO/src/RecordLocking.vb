@@ -20,7 +20,7 @@ Public Class RecordLocking
 	Private Shared Shadows Function Settings() As DAOBase.DAOBaseHelper
 		Dim returnValue As New DAOBaseHelper(New Common.Actions.RecordLocking, "Open Record Notification")
 		' The list is sorted by user.
-		returnValue.PrimarySortField = Schema.RecordLocking.Fields.UserID.ToString
+		returnValue.PrimarySortField = Schema.RecordLocking.Fields.UserGUID.ToString
 		returnValue.SourceSchema = New Schema.RecordLocking()
 		returnValue.Displays.InsertUpdate = "RecordLocking.InsertUpdate"
 		returnValue.Displays.List = "RecordLocking.List"
@@ -89,8 +89,8 @@ Public Class RecordLocking
 			If (DirectCast(p_modelState.HashTable("DataSet"), DataSet) IsNot Nothing AndAlso DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Count > 0) Then
 				' Only the first table is adjusted, and its OpenedDate column is shown as a
 				' date and time.
-				Dim col As DataColumn = DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(Schema.RecordLocking.Fields.OpenedDate.ToString)
-				Common.Display.Properties.ColumnDataFormat(col) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateTime
+				Dim col As DataColumn = DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(Schema.RecordLocking.Fields.Open_Time.ToString)
+				Common.Display.Properties.ColumnDataFormat(col) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateAndTime
 				col.Caption = "Open Date and Time"
 			End If
 		End If

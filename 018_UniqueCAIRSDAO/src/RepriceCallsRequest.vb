@@ -149,7 +149,7 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schDialCodes As New UCE_DialCodes
+            Private m_schDialCodes As New Common.Schema.UCE_DialCodes
 
             ''' <summary>
             ''' The properties address parameters by position. The order of the AddSQLExpression
@@ -165,9 +165,9 @@ Public Class RepriceCallsRequest
                 ' longest matching prefix.
                 DAOBuilder.AddRawSQLText("SELECT * FROM " & m_schDialCodes.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(UCE_DialCodes.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(Common.Schema.UCE_DialCodes.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(UCE_DialCodes.Fields.Prefix), "=", String.Empty, DbType.String)
+                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(Common.Schema.UCE_DialCodes.Fields.Prefix), "=", String.Empty, DbType.String)
                 DAOBuilder.AddRawSQLText(" )")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
@@ -242,7 +242,7 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypePricing As New UCE_CallTypePricing
+            Private m_schCallTypePricing As New Common.Schema.UCE_CallTypePricing
 
             Sub New()
 
@@ -251,9 +251,9 @@ Public Class RepriceCallsRequest
 
                 DAOBuilder.AddRawSQLText("SELECT * FROM " & m_schCallTypePricing.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schCallTypePricing.fn(UCE_CallTypePricing.Fields.CallTypeGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schCallTypePricing.fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypeGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schCallTypePricing.fn(UCE_CallTypePricing.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schCallTypePricing.fn(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" )")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
@@ -329,7 +329,7 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallDialRateZoneAssoc As New UCE_CallDialRateZoneAssoc
+            Private m_schCallDialRateZoneAssoc As New Common.Schema.UCE_CallDialRateZoneAssoc
 
             Sub New()
 
@@ -338,9 +338,9 @@ Public Class RepriceCallsRequest
 
                 DAOBuilder.AddRawSQLText("SELECT * FROM " & m_schCallDialRateZoneAssoc.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" )")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
@@ -416,7 +416,7 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schRates As New UCE_Rates
+            Private m_schRates As New Common.Schema.UCE_Rates
 
             Sub New()
 
@@ -425,9 +425,9 @@ Public Class RepriceCallsRequest
 
                 DAOBuilder.AddRawSQLText("SELECT * FROM " & m_schRates.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schRates.fn(UCE_Rates.Fields.rateTypeGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schRates.fn(Common.Schema.UCE_Rates.Fields.RateTypesGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schRates.fn(UCE_Rates.Fields.rateGroupsGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schRates.fn(Common.Schema.UCE_Rates.Fields.rateGroupsGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" )")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
@@ -511,13 +511,13 @@ Public Class RepriceCallsRequest
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
                 DAOBuilder.AddRawSQLText("SELECT ")
-                DAOBuilder.AddRawSQLText(m_schSite.fn(Schema.Site.Fields.UnitValue) & "," & _
-                                         m_schSite.fn(Schema.Site.Fields.BillingInterval) & "," & _
+                DAOBuilder.AddRawSQLText(m_schSite.fn(Schema.Site.Fields.Unit_Value) & "," & _
+                                         m_schSite.fn(Schema.Site.Fields.Billing_Interval) & "," & _
                                          m_schSite.fn(Schema.Site.Fields.RoundFirstMinute) & "," & _
-                                         m_schSite.fn(Schema.Site.Fields.RoundToNextPeriod))
+                                         m_schSite.fn(Schema.Site.Fields.Round_to_Next_Period))
                 DAOBuilder.AddRawSQLText(" FROM " & m_schSite.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schSite.fn(Schema.Site.Fields.SiteGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schSite.fn(Schema.Site.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
 
@@ -583,15 +583,15 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypes As New UCE_CallTypes
+            Private m_schCallTypes As New Common.Schema.UCE_CallTypes
 
             Sub New()
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schCallTypes.fn(UCE_CallTypes.Fields.CallTypesGUID, True) & " FROM UCE_CallTypes")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.CallTypesGUID, True) & " FROM UCE_CallTypes")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schCallTypes.fn(UCE_CallTypes.Fields.Call_Record_Type), "=", String.Empty, DbType.String)
+                DAOBuilder.AddSQLExpression(m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.Call_Record_Type), "=", String.Empty, DbType.String)
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
             End Sub
@@ -656,21 +656,21 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schExchangeRate As New UCE_ExchangeRate
+            Private m_schExchangeRate As New Common.Schema.UCE_ExchangeRate
 
             Sub New()
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schExchangeRate.fn(UCE_ExchangeRate.Fields.Rate_Value, True) & " FROM UCE_ExchangeRate")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Rate_Value, True) & " FROM UCE_ExchangeRate")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(UCE_ExchangeRate.Fields.Base_Call_Pricing_Group), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Base_Call_Pricing_Group), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
                 ' The comparison is strict, so a rate that becomes effective on ConversionDate
                 ' is not used for that date.
-                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(UCE_ExchangeRate.Fields.Effective_Date), "<", Date.Today, DbType.Date)
+                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Effective_Date), "<", Date.Today, DbType.Date)
                 DAOBuilder.AddRawSQLText(" )")
-                DAOBuilder.AddRawSQLText(" ORDER BY " & UCE_ExchangeRate.Fields.Effective_Date.ToString & " DESC")
+                DAOBuilder.AddRawSQLText(" ORDER BY " & Common.Schema.UCE_ExchangeRate.Fields.Effective_Date.ToString & " DESC")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
             End Sub
@@ -751,9 +751,9 @@ Public Class RepriceCallsRequest
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schSite.fn(Schema.Site.Fields.Call_Pricing_Group_GUID, True) & " FROM Site")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schSite.fn(Schema.Site.Fields.Call_Pricing_Group, True) & " FROM Site")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schSite.fn(Schema.Site.Fields.SiteGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schSite.fn(Schema.Site.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
 
@@ -828,7 +828,7 @@ Public Class RepriceCallsRequest
 
                 DAOBuilder.AddRawSQLText("SELECT " & m_schSystemSettings.fn(Schema.SystemSettings.Fields.intValue, True) & " FROM SystemSettings")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schSystemSettings.fn(Schema.SystemSettings.Fields.settingName), "=", String.Empty, DbType.String)
+                DAOBuilder.AddSQLExpression(m_schSystemSettings.fn(Schema.SystemSettings.Fields.Setting_Name), "=", String.Empty, DbType.String)
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
 
@@ -890,7 +890,7 @@ Public Class RepriceCallsRequest
 
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schZoneTimes As UCE_ZoneTimes
+            Private m_schZoneTimes As Common.Schema.UCE_ZoneTimes
             Private m_dicAllWeekDaysZoneTime As New Dictionary(Of DayOfWeek, DbCommand)
 
             ''' <summary>
@@ -912,19 +912,19 @@ Public Class RepriceCallsRequest
             ''' hold the objects built for Saturday.
             ''' </summary>
             Private Function CreateDayOfWeekQuery(DayOfWeek As DayOfWeek) As DbCommand
-                m_schZoneTimes = New UCE_ZoneTimes
+                m_schZoneTimes = New Common.Schema.UCE_ZoneTimes
 
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schZoneTimes.fn(UCE_ZoneTimes.Fields.rateTypesGUID, True) & " FROM UCE_ZoneTimes")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.rateTypesGUID, True) & " FROM UCE_ZoneTimes")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(UCE_ZoneTimes.Fields.zoneGroupsGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.zoneGroupsGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(UCE_ZoneTimes.Fields.callTimeStart), "<=", Date.Now, DbType.Date)
+                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.callTimeStart), "<=", Date.Now, DbType.Date)
                 DAOBuilder.AddRawSQLText(" )")
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(UCE_ZoneTimes.Fields.callTimeEnd), ">=", Date.Now, DbType.Date)
+                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.callTimeEnd), ">=", Date.Now, DbType.Date)
                 DAOBuilder.AddRawSQLText(" )")
                 DAOBuilder.AddRawSQLText(" AND (")
                 ' The weekday's enum name, such as "Monday", is used as the column name. The
@@ -1398,7 +1398,7 @@ Public Class RepriceCallsRequest
 
                     Dim l_startTime = Date.Now
 
-                    m_serviceLog.UpdateMessage("Starting legacy call pricing process.", NotificationLevel.Info, True)
+                    m_serviceLog.UpdateMessage("Starting legacy call pricing process.", NotificationLevel.Standard, True)
 
                     RepriceCalls_StandardRateTables(p_modelState)
 
@@ -1406,7 +1406,7 @@ Public Class RepriceCallsRequest
 
                     m_serviceLog.UpdateMessage(
                         "Completed legacy call pricing process.  Total time, " +
-                        Unique.Utilities.DateTimeManip.TimeSpanToString(l_endTime - l_startTime, False, False, True), NotificationLevel.Info, True)
+                        Unique.Utilities.DateTimeManip.TimeSpanToString(l_endTime - l_startTime, False, False, True), NotificationLevel.Standard, True)
                 Else
                     UCEPricing.CallRecordPricingFromPricingGroup.RunProcess(l_serviceLog, p_modelState, p_userPrivs.CoreUser)
                 End If
@@ -1528,7 +1528,7 @@ Public Class RepriceCallsRequest
 
         End If
 
-        m_serviceLog.UpdateMessage($"Processing {recordsTypeText}.  Search: {group.ToString()}", NotificationLevel.Info, True)
+        m_serviceLog.UpdateMessage($"Processing {recordsTypeText}.  Search: {group.ToString()}", NotificationLevel.Standard, True)
 
         ' The reader runs on the connection opened by the caller and is filtered by
         ' m_UserPrivs. RepriceCallsFromService must have set m_UserPrivs before this runs.
@@ -1578,7 +1578,7 @@ Public Class RepriceCallsRequest
                 m_previousFinalResult = finalResult
 
                 'not sure if necessary but need to make sure no null reference exceptions.
-                m_serviceLog?.UpdateMessage(fullResult, NotificationLevel.Info, True)
+                m_serviceLog?.UpdateMessage(fullResult, NotificationLevel.Standard, True)
             End Using
 
 
@@ -1619,10 +1619,10 @@ Public Class RepriceCallsRequest
     ''' Is_Priced set.
     ''' </summary>
     Private Function RepriceCalls_SingleRec(myReader As DbDataReader, myCmdPricing As PricingCommands) As Boolean
-        Dim schCallRecordList As New CallRecordList
-        Dim schSite As New Site
+        Dim schCallRecordList As New Common.Schema.View.CallRecordList
+        Dim schSite As New Common.Schema.Site
 
-        Dim isBilled = CType(myReader(schCallRecordList.Fn(CallRecordList.Fields.IsBilled)), Boolean)
+        Dim isBilled = CType(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.IsBilled)), Boolean)
 
         ' The billed check, number check, site pricing group, call type and call type pricing
         ' each end the call early with its own logged reason. Nothing is written to the record
@@ -1632,21 +1632,21 @@ Public Class RepriceCallsRequest
             Return False
         End If
 
-        Dim callRecGUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(CallRecordList.Fields.CallRecordGUID)))
-        Dim site_GUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(CallRecordList.Fields.SiteGUID)))
-        Dim callType = CType(myReader(schCallRecordList.Fn(CallRecordList.Fields.CallType)), String)
-        Dim callNumber = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(CallRecordList.Fields.Called_Number))))
+        Dim callRecGUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.CallRecordGUID)))
+        Dim site_GUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.SiteGUID)))
+        Dim callType = CType(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Call_Type)), String)
+        Dim callNumber = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Called_Number))))
 
-        Dim callDate = CDate(myReader(schCallRecordList.Fn(CallRecordList.Fields.Call_Date)))
-        Dim callTime = CDate(myReader(schCallRecordList.Fn(CallRecordList.Fields.Call_Time)))
+        Dim callDate = CDate(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Call_Date)))
+        Dim callTime = CDate(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Call_Time)))
 
         'previous values
-        Dim currentCost = CDec(myReader(schCallRecordList.Fn(CallRecordList.Fields.Cost)))
-        Dim callDuration = CDbl(myReader(schCallRecordList.Fn(CallRecordList.Fields.Duration)))
-        Dim currentForeignCurrencyCost = ConvHelper.TryDecimal(myReader(schCallRecordList.Fn(CallRecordList.Fields.Foreign_Currency_Cost)), Decimal.Zero)
-        Dim currentCountryName = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(CallRecordList.Fields.Country))))
-        Dim currentStateName = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(CallRecordList.Fields.State))))
-        Dim currentCityName = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(CallRecordList.Fields.City))))
+        Dim currentCost = CDec(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Cost)))
+        Dim callDuration = CDbl(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Duration)))
+        Dim currentForeignCurrencyCost = ConvHelper.TryDecimal(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Foreign_Currency)), Decimal.Zero)
+        Dim currentCountryName = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Country))))
+        Dim currentStateName = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.State))))
+        Dim currentCityName = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.City))))
 
         ' The number was trimmed when read, so a number of only spaces is also rejected here.
         If callNumber = "" Then
@@ -1687,19 +1687,19 @@ Public Class RepriceCallsRequest
         Dim drCallTypePricing As DataRow = CmdCallTypePricing_DT.Rows(0)
 
         Dim callTypePricing_GUID As Guid =
-         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.callTypePricingGUID)))
+         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.callTypePricingGUID)))
         Dim dialCodesGroupGUID As Guid =
-         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.DialCodesGUID)))
+         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGUID)))
         Dim useDistanceRatesHiddenZone As Boolean =
-         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.UseDistanceRates)), Boolean)
+         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.UseDistanceRates)), Boolean)
         Dim first_Period As Integer =
-         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.first_Period)), Integer)
+         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.first_Period)), Integer)
         Dim first_Cost As Single =
-         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.first_Cost)), Single)
+         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.first_Cost)), Single)
         Dim other_Period As Integer =
-            CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.other_Period)), Integer)
+            CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.other_Period)), Integer)
         Dim other_Cost As Single =
-         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.fn(UCE_CallTypePricing.Fields.other_Cost)), Single)
+         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.other_Cost)), Single)
 
         ' These stay empty when no dial code matches. The update below then writes empty
         ' Country, State and City over the values the record had.
@@ -1720,16 +1720,16 @@ Public Class RepriceCallsRequest
             If repriceDialCodes_DT.Rows.Count <> 0 Then
                 Dim drDialCode As DataRow = repriceDialCodes_DT.Rows(0)
                 Dim dialCodeGUID As Guid = GuidHelper.ObjectToGuid(
-                    drDialCode(myCmdPricing.DialCode.SchDialCode.fn(UCE_DialCodes.Fields.DialCodeGUID)))
+                    drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.DialCodeGUID)))
                 CountryNew = Trim(
                     StringManip.ObjectToCStr(
-                        drDialCode(myCmdPricing.DialCode.SchDialCode.fn(UCE_DialCodes.Fields.country))))
+                        drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.country))))
                 StateNew = Trim(
                     StringManip.ObjectToCStr(
-                        drDialCode(myCmdPricing.DialCode.SchDialCode.fn(UCE_DialCodes.Fields.State))))
+                        drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.State))))
                 CityNew = Trim(
                     StringManip.ObjectToCStr(
-                        drDialCode(myCmdPricing.DialCode.SchDialCode.fn(UCE_DialCodes.Fields.city))))
+                        drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.city))))
 
                 ' The rates from the call type pricing row are replaced only when
                 ' UseDistanceRates is set and the zone association, both group GUIDs, the zone
@@ -1744,12 +1744,12 @@ Public Class RepriceCallsRequest
                         Dim drDialCodeZoneAssoc As DataRow = CmdDialCodeZoneZsoc_DT.Rows(0)
 
                         Dim rateGroupsGUID As Guid = GuidHelper.ObjectToGuid(
-                            drDialCodeZoneAssoc(myCmdPricing.CallDialRateZoneAssoc.SchCallDialRateZoneAssoc.fn(
-                                             UCE_CallDialRateZoneAssoc.Fields.rateGroupGUID)))
+                            drDialCodeZoneAssoc(myCmdPricing.CallDialRateZoneAssoc.SchCallDialRateZoneAssoc.Fn(
+                                             Common.Schema.UCE_CallDialRateZoneAssoc.Fields.rateGroupGUID)))
 
                         Dim zoneGroupsGuid As Guid = GuidHelper.ObjectToGuid(
-                            drDialCodeZoneAssoc(myCmdPricing.CallDialRateZoneAssoc.SchCallDialRateZoneAssoc.fn(
-                                                   UCE_CallDialRateZoneAssoc.Fields.zoneGroupsGUID)))
+                            drDialCodeZoneAssoc(myCmdPricing.CallDialRateZoneAssoc.SchCallDialRateZoneAssoc.Fn(
+                                                   Common.Schema.UCE_CallDialRateZoneAssoc.Fields.zoneGroupsGUID)))
 
                         If rateGroupsGUID <> Guid.Empty AndAlso zoneGroupsGuid <> Guid.Empty Then
 
@@ -1767,19 +1767,19 @@ Public Class RepriceCallsRequest
                                     'overwrite the call type standard rates 
                                     first_Period =
                                         CType(
-                                            drRates(myCmdPricing.Rates.SchRates.fn(UCE_Rates.Fields.first_Period)),
+                                            drRates(myCmdPricing.Rates.SchRates.Fn(Common.Schema.UCE_Rates.Fields.first_Period)),
                                             Integer)
                                     first_Cost =
                                         CType(
-                                            drRates(myCmdPricing.Rates.SchRates.fn(UCE_Rates.Fields.first_Cost)),
+                                            drRates(myCmdPricing.Rates.SchRates.Fn(Common.Schema.UCE_Rates.Fields.first_Cost)),
                                             Single)
                                     other_Period =
                                         CType(
-                                            drRates(myCmdPricing.Rates.SchRates.fn(UCE_Rates.Fields.other_Period)),
+                                            drRates(myCmdPricing.Rates.SchRates.Fn(Common.Schema.UCE_Rates.Fields.other_Period)),
                                             Integer)
                                     other_Cost =
                                         CType(
-                                            drRates(myCmdPricing.Rates.SchRates.fn(UCE_Rates.Fields.other_Cost)),
+                                            drRates(myCmdPricing.Rates.SchRates.Fn(Common.Schema.UCE_Rates.Fields.other_Cost)),
                                             Single)
                                 End If
 
@@ -1806,13 +1806,13 @@ Public Class RepriceCallsRequest
                 ' Rows(0) needs the site to exist. A missing site throws here, which ends the
                 ' whole reader pass.
                 m_UnitValue =
-                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Site.Fields.UnitValue)), Integer)
+                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.Unit_Value)), Integer)
                 m_BillingInterval =
-                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Site.Fields.BillingInterval)), BillingInterval)
+                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.Billing_Interval)), BillingInterval)
                 m_RoundFirstPeriod =
-                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Site.Fields.RoundFirstMinute)), Boolean)
+                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.RoundFirstMinute)), Boolean)
                 m_RoundToNextPeriod =
-                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Site.Fields.RoundToNextPeriod)), Boolean)
+                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.Round_to_Next_Period)), Boolean)
 
                 m_LastSiteGUID = site_GUID
             End If

@@ -24,7 +24,7 @@ Public Class ResourceManager
         Dim m_settings As New DAOBaseHelper("Resource Manager", _
             DAOBaseHelper.Options.IncludeSiteAssociation)
 
-        m_settings.PrimarySortField = ResourceManagerMain.Fields.LastName.ToString
+        m_settings.PrimarySortField = ResourceManagerMain.Fields.Resource_Manager.ToString
         m_settings.SourceSchema = New ResourceManagerMain
         m_settings.Actions.InsertBeginKey = "ResourceManager.INSERT.BEGIN"
         m_settings.Actions.InsertKey = "ResourceManager.INSERT"

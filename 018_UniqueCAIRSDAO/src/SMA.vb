@@ -34,7 +34,7 @@ Public Class SMA
     Private Sub Do_CheckSMAPermission(ByVal modState As ModelState)
         Dim switchGUID As Guid = modState.HashTable("SwitchGUID")
         ' OR group, so a match on any one of the user's profiles is enough.
-        Dim searchGrp As New Group(SearchOperator.OpOR)
+        Dim searchGrp As New Group(SearchOperator.[OR])
         Dim searchItem As Item
 
         For Each profPriv As Model.ProfilePrivileges In m_UserPrivs.ProfileList
@@ -79,13 +79,13 @@ Public Class SMA
         Dim connKeyDef As New Schema.SwitchConnectionKeyDefinition
         Dim qb As New DAOHelper.DAOCommandBuilder(doHelper)
 
-        qb.AddRawSQLText("SELECT " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Port))
+        qb.AddRawSQLText("SELECT " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.IP_Port))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Login))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Password))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.SwitchConnectionName))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Protocol))
-        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.BaudRate))
-        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.StopBits))
+        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Baud_Rate))
+        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Stop_Bits))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.LocalPort))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.ConTimeOut))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.LineDirection))
@@ -98,7 +98,7 @@ Public Class SMA
         qb.AddRawSQLText(" FROM " & connKeyDef.TableName & " INNER JOIN " & swCon.TableName)
         qb.AddRawSQLText(" ON " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.KeyDefGuid))
         qb.AddRawSQLText(" = " & connKeyDef.TableName & "." & connKeyDef.Fn(Schema.SwitchConnectionKeyDefinition.Fields.KeyDefGuid))
-        qb.AddRawSQLText(" WHERE " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.ConnectionGUID))
+        qb.AddRawSQLText(" WHERE " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.ConnectionKeyGUID))
         ' The value is a typed Guid, so the literal is always 36 characters of hex digits and
         ' hyphens.
         qb.AddRawSQLText(" = '" & connectionGuid.ToString & "'")
@@ -121,7 +121,7 @@ Public Class SMA
         Dim switchConnection As New Schema.SwitchConnection
         Dim qb As New DAOHelper.DAOCommandBuilder(doHelper)
 
-        qb.AddRawSQLText("SELECT " & switchConnection.Fn(Schema.SwitchConnection.Fields.ConnectionGUID) & ", ")
+        qb.AddRawSQLText("SELECT " & switchConnection.Fn(Schema.SwitchConnection.Fields.ConnectionKeyGUID) & ", ")
         qb.AddRawSQLText(switchConnection.Fn(Schema.SwitchConnection.Fields.SwitchConnectionName))
         qb.AddRawSQLText(" FROM " & switchConnection.TableName)
         qb.AddRawSQLText(" WHERE " & switchConnection.Fn(Schema.SwitchConnection.Fields.ServerName, True) & " = ")

@@ -64,7 +64,7 @@ Public Class SMALogging
 															   origination, privs)
 			dao.DB.ExecuteNonQuery(cmd)
 		Catch ex As Exception
-			EventLogWriter.WriteToEventLog(ex.Message, EventLogEntryType.Information)
+			Common.EventLogWriter.WriteToEventLog(ex.Message, EventLogEntryType.Information)
 		End Try
 	End Sub
 
@@ -124,7 +124,7 @@ Public Class SMALogging
 		Dim db As New DisplayBuilderHelper
 		Try
 			Dim ds As DataSet = db.BuildDisplayDataByUserPrivileges("SMALogging.GETSESSIONSBYSWITCH",
-																	privs, Nothing)
+																	privs)
 			modState.HashTable.Add("DataSet", ds)
 		Catch ex As Exception
 			modState.Exception = ex

@@ -34,11 +34,11 @@ Public Class SPBillingNumbersWithoutCalls
 
         ' The TCO GUID is read under the OrgTCOAssoc TCOGUID field name, not a literal key.
         ' IncludeNeverCalledNumbers feeds the ChkInactives parameter.
-        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.TCOGUID), DbType.Guid, p_modelState.HashTable(New OrgTCOAssoc().Fn(Unique.CAIRS.Common.Schema.OrgTCOAssoc.Fields.TCOGUID)))
-        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.BillingStartDate), DbType.Date, p_modelState.HashTable("BillingStartDate"))
-        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.BillingEndDate), DbType.Date, p_modelState.HashTable("BillingEndDate"))
+        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.TCOGUID), DbType.Guid, p_modelState.HashTable(New Common.Schema.OrgTCOAssoc().Fn(Unique.CAIRS.Common.Schema.OrgTCOAssoc.Fields.TCOGUID)))
+        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.StartDate), DbType.Date, p_modelState.HashTable("BillingStartDate"))
+        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.EndDate), DbType.Date, p_modelState.HashTable("BillingEndDate"))
         helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.OrderByClause), DbType.String, p_modelState.HashTable("OrderByClause"))
-        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.ChkInactives), DbType.Boolean, p_modelState.HashTable("IncludeNeverCalledNumbers"))
+        helper.DB.AddInParameter(daoCmd, tcoNumbersw0Calls.PN(TCONumberWithoutCall.Params.IncludeNeverCalledNumbers), DbType.Boolean, p_modelState.HashTable("IncludeNeverCalledNumbers"))
 
         Dim ds As DataSet = helper.DB.ExecuteDataSet(daoCmd)
         ' Only the first result table has its GUID columns hidden. Add needs "DataSet" to be

@@ -51,7 +51,7 @@ Public Class SecurityMonitor
         Dim table As DataTable = resultSet.Tables(0)
         ' Must follow MyBase.DoList, which fills "DataSet"; the first table's last-accessed
         ' column is then shown as a date.
-        Common.Display.Properties.ColumnDataFormat(table.Columns(schema.fn_AccessedStatus(False))) = DataFormat.Date
+        Common.Display.Properties.ColumnDataFormat(table.Columns(schema.fn_AccessedStatus(False))) = DataFormat.DateOnly
     End Sub
     Protected Overrides Sub DoDelete(ByVal p_ModelState As Unique.Utilities.ModelState)
         MyBase.DoDelete(p_ModelState)
@@ -80,7 +80,7 @@ Public Class SecurityMonitor
         Using progress As New ServiceLogHelper(p_modelState)
             Dim totalMonitorIndicators As Integer = DeleteLoggedOutUserMonitorIndicators(progress)
             Dim totalEditIndicators As Integer = DeleteLoggedOutEditIndicators(progress)
-            progress.UpdateMessage(String.Format("Removed {0} logged out user {1} and {2} logged out user edit indicator {3}.", totalMonitorIndicators, "record".MakePluralIfNeeded(totalMonitorIndicators), totalEditIndicators, "record".MakePluralIfNeeded(totalEditIndicators)), Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information, True)
+            progress.UpdateMessage(String.Format("Removed {0} logged out user {1} and {2} logged out user edit indicator {3}.", totalMonitorIndicators, "record".MakePluralIfNeeded(totalMonitorIndicators), totalEditIndicators, "record".MakePluralIfNeeded(totalEditIndicators)), Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard, True)
         End Using
     End Sub
     Private Function DeleteLoggedOutUserMonitorIndicators(ByVal progress As ServiceLogHelper) As Integer
@@ -112,7 +112,7 @@ Public Class SecurityMonitor
     End Function
     Private Function DeleteLoggedOutEditIndicators(ByVal progress As ServiceLogHelper) As Integer
 
-        Dim manager As DAOCore.IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
+        Dim manager As Root.DAOCore.IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
         Dim cb As ICommandBuilder = manager.CreateCommandBuilder()
         Dim monitorSchema As New Unique.DTO.Table.SecurityMonitor.SchemaName()
         Dim userMonitor As New Unique.DTO.Table.SystemUserMonitor.SchemaName()

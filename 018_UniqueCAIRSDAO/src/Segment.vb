@@ -24,7 +24,7 @@ Public Class Segment
         daoSettings.SecondarySortField = Common.Schema.Segment.Fields.Segment_Number.ToString
 
         daoSettings.SourceSchema = New Common.Schema.Segment
-        daoSettings.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.Segment_GUID.ToString
+        daoSettings.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.SegmentGUID.ToString
         daoSettings.ParentGuidFieldName = Common.Schema.Segment.Fields.Circuit_GUID.ToString
 
         daoSettings.BilledAssignmentAssocSchema = New Common.Schema.BilledAssignmentSegmentAssoc

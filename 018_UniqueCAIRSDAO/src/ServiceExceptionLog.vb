@@ -14,7 +14,7 @@ Public Class ServiceExceptionLog
 	Private Shared Function GetSettings() As DAOBaseHelper
 		Dim returnItem As New DAOBaseHelper(New Common.Actions.ServiceExceptionLog, "Service Exception Log")
 		returnItem.SourceSchema = New Common.Schema.ServiceExceptionLog
-		returnItem.PrimarySortField = Common.Schema.ServiceExceptionLog.Fields.LogDT.ToString
+		returnItem.PrimarySortField = Common.Schema.ServiceExceptionLog.Fields.Date_Time.ToString
 		returnItem.Displays.InsertUpdate = "ServiceExceptionLog.InsertUpdate"
 		returnItem.Displays.List = "ServiceExceptionLog.List"
 		Return returnItem

@@ -42,10 +42,10 @@ Public Class ServiceManagerConfiguration : Inherits DAOBase
         Dim dspInsertUpdate As New Common.Display.Keys.ServiceManagerStatus.DisplayInsertUpdate
         DoList(p_modelState, dspInsertUpdate)
         Dim dt As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(0)
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.StatusStartTimeUTC)))
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.LastRunStart)))
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.LastRunEnd)))
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.NextRunStart)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.Status_Last_Updated_Date)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.Date_Last_Started)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.Date_Last_Completed)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(dspInsertUpdate.SchemaRef.Fn(Schema.ServiceManagerStatus.Fields.Next_Expected_Process_Run_Time)))
     End Sub
 
     ''' <summary>

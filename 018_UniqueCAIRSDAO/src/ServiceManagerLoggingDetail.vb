@@ -39,7 +39,7 @@ Public Class ServiceManagerLoggingDetail
     Public Shared Sub Do_Insert(ByVal p_modelState As Utilities.ModelState)
         Dim exLogSchema As New CAIRS.Common.Schema.ServiceManagerLoggingDetail
 
-        Dim srvMgrLogGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagementLogGUID)))
+        Dim srvMgrLogGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)))
 
         Dim Module_Name As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ModuleName)), String)
         Dim Exception_Type As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ExceptionType)), String)
@@ -52,8 +52,8 @@ Public Class ServiceManagerLoggingDetail
 
         ' Each detail row gets a new GUID of its own. The exception time is the server's local
         ' time.
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagementLoggingDetailGuid)) = Guid.NewGuid
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagementLogGUID)) = srvMgrLogGUID
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)) = Guid.NewGuid
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)) = srvMgrLogGUID
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ExceptionTime)) = Now
 
         ' Missing or empty text fields are stored as "(undefined)" rather than left empty.
@@ -94,7 +94,7 @@ Public Class ServiceManagerLoggingDetail
         Dim cmd As New DAOHelper.DAOCommandBuilder(doHelper)
         cmd.AddRawSQLText("SELECT * From " & svmExLogSchema.TableName)
         cmd.AddRawSQLText(" WHERE ")
-        cmd.AddSQLExpression(svmExLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagementLoggingDetailGuid), "=", Guid.Empty, DbType.Guid)
+        cmd.AddSQLExpression(svmExLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID), "=", Guid.Empty, DbType.Guid)
         Return cmd.BuildDbCommand(True)
     End Function
 
@@ -134,7 +134,7 @@ Public Class ServiceManagerLoggingDetail
         ' Deletes every detail row of the given log. Errors are not caught here, so they reach the
         ' caller.
         Dim sch As New CAIRS.Common.Schema.ServiceManagerLoggingDetail
-        Dim fnServiceManagementLogGUID As String = sch.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagementLogGUID)
+        Dim fnServiceManagementLogGUID As String = sch.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)
 
         Dim DOH As New DAOHelper(Nothing, Nothing, Nothing)
         Dim myCmd As New DAOHelper.DAOCommandBuilder(DOH)

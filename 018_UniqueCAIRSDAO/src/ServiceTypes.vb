@@ -50,7 +50,7 @@ Public Class FeatureKeyMap
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New Actions.FeatureKeyMap, "Feature Key Map")
         helper.PrimarySortField = Schema.FeatureKeyMap.Fields.Name.ToString()
-        helper.ParentGuidFieldName = Schema.FeatureKeyMap.Fields.switch_guid.ToString()
+        helper.ParentGuidFieldName = Schema.FeatureKeyMap.Fields.RelatedSwitchGUID.ToString()
         helper.SourceSchema = New Schema.FeatureKeyMap
         helper.Displays.InsertUpdate = "FeatureKeyMap.InsertUpdate"
         helper.Displays.List = "FeatureKeyMap.List"
@@ -91,7 +91,7 @@ Public Class FeatureKeyMap
             ' A GUID takes precedence over SwitchType when both keys are present. Guid.Empty
             ' is treated the same as a missing GUID.
             If guidParent <> Guid.Empty Then
-                retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMap.List", m_UserPrivs, guidParent, fkm.Fn(Schema.FeatureKeyMap.Fields.switch_guid), Nothing, modState, Nothing)
+                retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMap.List", m_UserPrivs, guidParent, fkm.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID), Nothing, modState, Nothing)
             ElseIf SwitchType <> -1 Then
                 Dim search As New Search.Group(Search.SearchOperator.[And])
                 search.AddItemToSearch(New Search.Item(fkm.Fn(Schema.FeatureKeyMap.Fields.switch_Type), "=", SwitchType, DbType.Int32, "", Search.SimpleSqlFunctionType.None))
@@ -157,8 +157,8 @@ Public Class FeatureKeyMap
             Dim feature_guid As Integer
             Dim keymap_guid As Integer
 
-            feature_guid = CInt(feature(Schema.View.FeatureKeyMapFeaturesDetailed.Fields.feature_guid.ToString()))
-            keymap_guid = CInt(feature(Schema.View.FeatureKeyMapFeaturesDetailed.Fields.keymap_guid.ToString()))
+            feature_guid = CInt(feature(Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureGUID.ToString()))
+            keymap_guid = CInt(feature(Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FkmGUID.ToString()))
 
             ' A match reuses the existing button's GUID and deletes that button's
             ' SetButtonFeatures rows in the database right away, while new button rows are
@@ -253,7 +253,7 @@ Public Class FeatureKeyMap
 
         cmdBuilder.AddRawSQLText("SELECT " & Schema.FeatureKeyMap.Fields.guid.ToString() & "," & Schema.FeatureKeyMap.Fields.name.ToString() & " FROM ")
         cmdBuilder.AddRawSQLText("FeatureKeyMap WHERE ")
-        cmdBuilder.AddSQLExpression(Schema.FeatureKeyMap.Fields.switch_guid.ToString(), "=", switchGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID.ToString(), "=", switchGuid, DbType.Guid)
 
         Using rdr As IDataReader = daoHelper.DB.ExecuteReader(cmdBuilder.BuildDbCommand(True))
             Dim tbl As Hashtable = New Hashtable
@@ -276,7 +276,7 @@ Public Class FeatureKeyMap
         Dim cmdBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
         cmdBuilder.AddRawSQLText("SELECT * FROM FeatureKeyMapFeatIndex WHERE ")
-        cmdBuilder.AddSQLExpression(Schema.FeatureKeyMapFeatIndex.Fields.fkm_guid.ToString(), "=", fkmGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID.ToString(), "=", fkmGuid, DbType.Guid)
 
         Dim tbl As DataTable = Nothing
         ' tbl starts as Nothing, so FillTable must assign it before TableName is set below.
@@ -323,9 +323,9 @@ Public Class FeatureKeyMap
         Dim fkm As New Schema.FeatureKeyMap
         Dim cmdBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
         cmdBuilder.AddRawSQLText("SELECT " & fkm.Fn(Schema.FeatureKeyMap.Fields.guid) & " FROM " & fkm.TableName)
-        cmdBuilder.AddRawSQLText(" WHERE " & fkm.Fn(Schema.FeatureKeyMap.Fields.switch_guid) & " = ")
+        cmdBuilder.AddRawSQLText(" WHERE " & fkm.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID) & " = ")
         ' The switch GUID and the name are sent as parameters, not joined into the SQL text.
-        cmdBuilder.AddSQLParameter(fkm.Fn(Schema.FeatureKeyMap.Fields.switch_guid), switchGUID, DbType.Guid)
+        cmdBuilder.AddSQLParameter(fkm.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID), switchGUID, DbType.Guid)
         cmdBuilder.AddRawSQLText(" AND " & "(" & fkm.Fn(Schema.FeatureKeyMap.Fields.Name) & " = ")
         cmdBuilder.AddSQLParameter(fkm.Fn(Schema.FeatureKeyMap.Fields.Name), fkmName, DbType.String)
         cmdBuilder.AddRawSQLText(")")

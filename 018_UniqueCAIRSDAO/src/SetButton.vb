@@ -131,7 +131,7 @@ Public Class SetButton
             ' The AHACode column receives the key map button number of the unmatched entry.
             r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.AHACode, False)) = discrepancy.ThisKeyIndex.ButtonNumber
             Dim thisFeature As String = DoListFeatureKeyMapDiscrepancies_GetFeatureByGUID(discrepancy.ThisKeyIndex.FeatureGUID)
-            r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.Feature, False)) = thisFeature
+            r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.Feature_Name, False)) = thisFeature
             ' Discrepancies are added set by set, so consecutive rows usually share a port.
             ' The port name is looked up only when the port differs from the previous row's
             ' port, not once per distinct port.
@@ -155,7 +155,7 @@ Public Class SetButton
     ''' </summary>
     Private Function DoListFeatureKeyMapDiscrepancies_GetFeatureByGUID(ByVal featureGuid As Guid) As String
         Dim feat As New Schema.SwitchFeature
-        Return Utilities.StringManip.ObjectToCStr(ExecuteScalarByRecord(feat.TableName, feat.Fn(Schema.SwitchFeature.Fields.sfeName, False), featureGuid, "GUID", False))
+        Return Utilities.StringManip.ObjectToCStr(ExecuteScalarByRecord(feat.TableName, feat.Fn(Schema.SwitchFeature.Fields.Feature_Name, False), featureGuid, "GUID", False))
     End Function
 
     ''' <summary>
@@ -163,7 +163,7 @@ Public Class SetButton
     ''' </summary>
     Private Function DoListFeatureKeyMapDiscrepancies_GetPortByGUID(ByVal portGuid As Guid) As String
         Dim feat As New Schema.PortDetail
-        Return Utilities.StringManip.ObjectToCStr(ExecuteScalarByRecord(feat.TableName, feat.Fn(Schema.PortDetail.Fields.portName, False), portGuid, "GUID", False))
+        Return Utilities.StringManip.ObjectToCStr(ExecuteScalarByRecord(feat.TableName, feat.Fn(Schema.PortDetail.Fields.Port_Name, False), portGuid, "GUID", False))
     End Function
 
     ''' <summary>
@@ -186,7 +186,7 @@ Public Class SetButton
         Dim asOfDate As Date? = Nothing
         ' An optional as-of date comes from HashTable under the name of the UserActivityLog
         ' DateTime field. Without it, every set that has a key map is returned.
-        asOfDate = Utilities.ConvHelper.TryDate(p_modelState.HashTable(Schema.UserActivityLog.Fields.DateTime.ToString))
+        asOfDate = Utilities.ConvHelper.TryDate(p_modelState.HashTable(Schema.UserActivityLog.Fields.Activity_Date.ToString))
 
         Dim setMainSchema As New Schema.SetMain
         Dim activityLog As New Schema.UserActivityLog
@@ -209,7 +209,7 @@ Public Class SetButton
                 ' This links each set to the activity log entries whose related GUID equals
                 ' the set's Siteguid.
                 .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.Siteguid, False), userActivityLogRelatedGUID.TableName, userActivityLogRelatedGUID.Fn(Schema.UserActivityLogRelatedGUID.Fields.RelatedGUID, False), True, Nothing, False))
-                .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(userActivityLogRelatedGUID.TableName, userActivityLogRelatedGUID.Fn(Schema.UserActivityLogRelatedGUID.Fields.UserActivityLogGUID, False), activityLog.TableName, activityLog.Fn(Schema.UserActivityLog.Fields.GUID, False), False, Nothing, False))
+                .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(userActivityLogRelatedGUID.TableName, userActivityLogRelatedGUID.Fn(Schema.UserActivityLogRelatedGUID.Fields.LogGUID, False), activityLog.TableName, activityLog.Fn(Schema.UserActivityLog.Fields.GUID, False), False, Nothing, False))
             Else
                 .AddRawSQLText(setMainSchema.TableName)
             End If
@@ -220,7 +220,7 @@ Public Class SetButton
                 .AddAndClause()
                 ' Only sets with at least one activity log entry on or after the date are
                 ' kept.
-                .AddSQLExpression(activityLog.Fn(Schema.UserActivityLog.Fields.DateTime, False), ">=", asOfDate.Value, DbType.Date)
+                .AddSQLExpression(activityLog.Fn(Schema.UserActivityLog.Fields.Activity_Date, False), ">=", asOfDate.Value, DbType.Date)
             End If
         End With
         Dim dt As DataTable = dbHelper.FillDataTable(commandBuilder.BuildDbCommand(True), setMainSchema.TableName, False, False)
@@ -234,7 +234,7 @@ Public Class SetButton
 
     Private Function GetFeatureKeyMapFeatures(ByVal keyMapGuid As Guid) As Common.Helpers.Switch.Feature.KeyMapFeatureIndex
         Dim featIndexSchema As New Schema.FeatureKeyMapFeatIndex
-        Dim item As New Utilities.Search.Item(featIndexSchema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID, False), "=", keyMapGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim item As New Utilities.Search.Item(featIndexSchema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID, False), "=", keyMapGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(featIndexSchema.TableName, item, False, Nothing, 0, "*", Nothing, False)
         ' Returns Nothing when the key map has no feature entries.
         If Utilities.ADOMod.IsDataTableWithRows(dt) = False Then Return Nothing

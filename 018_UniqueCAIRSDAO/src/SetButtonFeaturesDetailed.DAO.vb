@@ -37,7 +37,7 @@ Public Class SetButtonFeaturesDetailed
         ' returned under "DataSet". Add fails if that key is already present.
         Dim SearchGroup As Group = p_modelState.HashTable.Item("SearchGroup")
         Dim ds As DataSet
-        ds = MyBase.DoList_WithSearch(p_modelState, SearchGroup, Nothing)
+        ds = MyBase.DoList_WithSearch(p_modelState, SearchGroup)
         p_modelState.HashTable.Add("DataSet", ds)
     End Sub
 #End Region

@@ -67,22 +67,22 @@ Private Function GetPickListCommand(dao As DAOHelper, switchType As Integer) As 
 
     ' Build the SQL Statement 
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
-    builder.AddRawSQLText("SELECT " & setDeviceSetSchema.Fn(SetType.Fields.Name, True) & ", ")
-    builder.AddRawSQLText(setDeviceSetSchema.Fn(SetType.Fields.guid, True) & ", ")
-    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.Guid, True) & " AS SetTypeBySwitchTypeGuid, ")
-    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, True) & ", ")
-    builder.AddRawSQLText(setDeviceSetSchema.Fn(SetType.Fields.CategoryGUID, True) & ", ")
-    builder.AddRawSQLText(setDeviceImageSchema.Fn(SetTypeImage.Fields.Image, True))
+    builder.AddRawSQLText("SELECT " & setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.Set_Type_Name, True) & ", ")
+    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.guid, True) & ", ")
+    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.Guid, True) & " AS SetTypeBySwitchTypeGuid, ")
+    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True) & ", ")
+    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.CategoryGUID, True) & ", ")
+    builder.AddRawSQLText(setDeviceImageSchema.Fn(Common.Schema.SetTypeImage.Fields.Set_Image, True))
     ' The inner joins drop any set type that lacks an image row or a link row for the requested
     ' switch type.
     builder.AddRawSQLText(" FROM " & setDeviceSetSchema.TableName & " INNER JOIN " & setDeviceBySwitchTypeSchema.TableName & " ON ")
-    builder.AddRawSQLText(setDeviceSetSchema.Fn(SetType.Fields.Guid, True) & " = ")
-    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SetTypeGuid, True))
-    builder.AddRawSQLText(" INNER JOIN " & setDeviceImageSchema.TableName & " ON " & setDeviceSetSchema.Fn(SetType.Fields.Guid, True) & " = ")
-    builder.AddRawSQLText(setDeviceImageSchema.Fn(SetTypeImage.Fields.SetTypeGuid, True))
-    builder.AddRawSQLText(" WHERE " & setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, True) & " = ")
+    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.Guid, True) & " = ")
+    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGuid, True))
+    builder.AddRawSQLText(" INNER JOIN " & setDeviceImageSchema.TableName & " ON " & setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.Guid, True) & " = ")
+    builder.AddRawSQLText(setDeviceImageSchema.Fn(Common.Schema.SetTypeImage.Fields.SetTypeGuid, True))
+    builder.AddRawSQLText(" WHERE " & setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True) & " = ")
     ' The integer switch type is bound as Int32 against the link table's SwitchTypeGuid column.
-    builder.AddSQLParameter(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, False), switchType, DbType.Int32)
+    builder.AddSQLParameter(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, False), switchType, DbType.Int32)
 
     Return builder.BuildDbCommand
 End Function
@@ -124,8 +124,8 @@ Private Function GetAvailableSwitchesCommand(doHelper As DAOHelper, privs As Pri
 
     Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
     ' DISTINCT stops a switch linked through several profile rows from appearing once per link.
-    builder.AddRawSQLText("SELECT DISTINCT " & switchSchema.Fn(Schema.Switch.Fields.Name, True) & ", ")
-    builder.AddRawSQLText(switchSchema.Fn(Schema.Switch.Fields.SwitchType, True) & ", ")
+    builder.AddRawSQLText("SELECT DISTINCT " & switchSchema.Fn(Schema.Switch.Fields.Switch_Name, True) & ", ")
+    builder.AddRawSQLText(switchSchema.Fn(Schema.Switch.Fields.Switch_Type, True) & ", ")
     builder.AddRawSQLText(switchSchema.Fn(Schema.Switch.Fields.GUID, True))
     builder.AddRawSQLText(" FROM " & switchSchema.TableName & " INNER JOIN " & profileSwitchSchema.TableName)
     builder.AddRawSQLText(" ON " & switchSchema.Fn(Schema.Switch.Fields.GUID, True) & "=" & profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.ProfileGUID, True))
@@ -165,17 +165,17 @@ Private Function GetAvailableSetsByTypeCommand(doHelper As DAOHelper, switches A
 
     Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
     ' Build the SQL Statement 
-    builder.AddRawSQLText("SELECT " & setDeviceSetSchema.Fn(SetType.Fields.Name, True) & ", ")
-    builder.AddRawSQLText(setDeviceSetSchema.Fn(SetType.Fields.guid, True) & ", ")
-    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.Guid, True) & " AS SetTypeBySwitchTypeGuid, ")
-    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, True) & ", ")
-    builder.AddRawSQLText(setDeviceImage.Fn(SetTypeImage.Fields.Image, True))
+    builder.AddRawSQLText("SELECT " & setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.Set_Type_Name, True) & ", ")
+    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.guid, True) & ", ")
+    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.Guid, True) & " AS SetTypeBySwitchTypeGuid, ")
+    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True) & ", ")
+    builder.AddRawSQLText(setDeviceImage.Fn(Common.Schema.SetTypeImage.Fields.Set_Image, True))
     ' As in the picklist, the inner joins drop set types that have no image row or no link row.
     builder.AddRawSQLText(" FROM " & setDeviceSetSchema.TableName & " INNER JOIN " & setDeviceBySwitchTypeSchema.TableName & " ON ")
-    builder.AddRawSQLText(setDeviceSetSchema.Fn(SetType.Fields.Guid, True) & " = ")
-    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SetTypeGuid, True))
-    builder.AddRawSQLText(" INNER JOIN " & setDeviceImage.TableName & " ON " & setDeviceSetSchema.Fn(SetType.Fields.guid, True) & " = ")
-    builder.AddRawSQLText(setDeviceImage.Fn(SetTypeImage.Fields.SetTypeGuid, True))
+    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.Guid, True) & " = ")
+    builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGuid, True))
+    builder.AddRawSQLText(" INNER JOIN " & setDeviceImage.TableName & " ON " & setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.guid, True) & " = ")
+    builder.AddRawSQLText(setDeviceImage.Fn(Common.Schema.SetTypeImage.Fields.SetTypeGuid, True))
     builder.AddRawSQLText(" WHERE ")
 
 
@@ -185,11 +185,11 @@ Private Function GetAvailableSetsByTypeCommand(doHelper As DAOHelper, switches A
     If switches.HasRows Then
         Dim I As Integer = 0
         Do While switches.Read
-            builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, True) & " = ")
+            builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True) & " = ")
             ' GetValue(1) reads the SwitchType column, so GetAvailableSwitchesCommand must keep
             ' selecting Name, SwitchType, GUID in that order. This loop reads the reader to its
             ' end, so it cannot be read again afterwards.
-            builder.AddSQLParameter(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, False) & I.ToString, switches.GetValue(1), DbType.Int16)
+            builder.AddSQLParameter(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, False) & I.ToString, switches.GetValue(1), DbType.Int16)
             builder.AddRawSQLText(" OR ")
             I += 1
         Loop
@@ -200,10 +200,10 @@ Private Function GetAvailableSetsByTypeCommand(doHelper As DAOHelper, switches A
         End If
     Else
         'NO Switches are selected, so no set devices should show ... the command will still execute as a result
-        builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, True) & " = ")
+        builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True) & " = ")
         ' " WHERE " is already in the text, so a predicate must follow it for the statement to
         ' parse. Using -1 keeps the statement valid when there are no switches.
-        builder.AddSQLParameter(setDeviceBySwitchTypeSchema.Fn(SetTypeBySwitchType.Fields.SwitchTypeGuid, False), -1, DbType.Int16)
+        builder.AddSQLParameter(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, False), -1, DbType.Int16)
         GetAvailableSetsByTypeCommand = builder.BuildDbCommand
     End If
 End Function
@@ -250,8 +250,8 @@ Private Function GetDeleteSetCommand(dao As DAOHelper, setGuid As Object) As DbC
     Dim setDeviceSetSchema As New Schema.SetType
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("DELETE FROM [" & setDeviceSetSchema.TableName)
-    builder.AddRawSQLText("] WHERE [" & setDeviceSetSchema.Fn(SetType.Fields.guid, False) & "] = ")
-    builder.AddSQLParameter(setDeviceSetSchema.Fn(SetType.Fields.guid, False), setGuid, DbType.Guid)
+    builder.AddRawSQLText("] WHERE [" & setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.guid, False) & "] = ")
+    builder.AddSQLParameter(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.guid, False), setGuid, DbType.Guid)
     Return builder.BuildDbCommand(True)
 End Function
 
@@ -260,8 +260,8 @@ Private Function GetDeleteImageCommand(dao As DAOHelper, setGuid As Object) As D
     Dim comment As String = Nothing
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("DELETE FROM [" & setDeviceImageSchema.TableName)
-    builder.AddRawSQLText("] WHERE [" & setDeviceImageSchema.Fn(SetTypeImage.Fields.SetTypeGuid, False) & "] = ")
-    builder.AddSQLParameter(setDeviceImageSchema.Fn(SetTypeImage.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
+    builder.AddRawSQLText("] WHERE [" & setDeviceImageSchema.Fn(Common.Schema.SetTypeImage.Fields.SetTypeGuid, False) & "] = ")
+    builder.AddSQLParameter(setDeviceImageSchema.Fn(Common.Schema.SetTypeImage.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
     Return builder.BuildDbCommand(True)
 End Function
 
@@ -269,8 +269,8 @@ Private Function GetDeleteSwitchCommand(dao As DAOHelper, setSwitchGuid As Objec
     Dim setDeviceSetSwitchSchema As New Schema.SetTypeBySwitchType
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("DELETE FROM [" & setDeviceSetSwitchSchema.TableName)
-    builder.AddRawSQLText("] WHERE [" & setDeviceSetSwitchSchema.Fn(SetTypeBySwitchType.Fields.Guid, False) & "] = ")
-    builder.AddSQLParameter(setDeviceSetSwitchSchema.Fn(SetTypeBySwitchType.Fields.Guid, False), setSwitchGuid, DbType.Guid)
+    builder.AddRawSQLText("] WHERE [" & setDeviceSetSwitchSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.Guid, False) & "] = ")
+    builder.AddSQLParameter(setDeviceSetSwitchSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.Guid, False), setSwitchGuid, DbType.Guid)
     Return builder.BuildDbCommand(True)
 End Function
 
@@ -278,8 +278,8 @@ Private Function GetDeleteButtonCommand(dao As DAOHelper, setGuid As Object) As 
     Dim setDeviceButtonSchema As New Schema.SetTypeButton
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("DELETE FROM [" & setDeviceButtonSchema.TableName)
-    builder.AddRawSQLText("] WHERE [" & setDeviceButtonSchema.Fn(SetTypeButton.Fields.SetTypeGuid, False) & "] = ")
-    builder.AddSQLParameter(setDeviceButtonSchema.Fn(SetTypeButton.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
+    builder.AddRawSQLText("] WHERE [" & setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGuid, False) & "] = ")
+    builder.AddSQLParameter(setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
     Return builder.BuildDbCommand(True)
 End Function
 
@@ -288,8 +288,8 @@ Private Function GetDeleteVirtualButtonCommand(dao As DAOHelper, setBySwitchGuid
 
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("DELETE FROM " & setDeviceVirtualButtonSchema.TableName & " WHERE ")
-    builder.AddRawSQLText(setDeviceVirtualButtonSchema.Fn(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False) & " = ")
-    builder.AddSQLParameter(setDeviceVirtualButtonSchema.Fn(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False), setBySwitchGuid, DbType.Guid)
+    builder.AddRawSQLText(setDeviceVirtualButtonSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False) & " = ")
+    builder.AddSQLParameter(setDeviceVirtualButtonSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False), setBySwitchGuid, DbType.Guid)
     Return builder.BuildDbCommand(True)
 End Function
 
@@ -413,10 +413,10 @@ Private Function GetButtonsCommand(dao As DAOHelper, setGuid As Object) As Syste
 
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("SELECT * FROM " & setDeviceButtonSchema.TableName & " WHERE ")
-    builder.AddRawSQLText(setDeviceButtonSchema.Fn(SetTypeButton.Fields.SetTypeGuid, False) & " = ")
-    builder.AddSQLParameter(setDeviceButtonSchema.Fn(SetTypeButton.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
+    builder.AddRawSQLText(setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGuid, False) & " = ")
+    builder.AddSQLParameter(setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
     ' Buttons come back ordered by Key, and virtual buttons are ordered by Line and then Key.
-    builder.AddRawSQLText(" ORDER BY " & setDeviceButtonSchema.Fn(SetTypeButton.Fields.Key, False) & " ASC")
+    builder.AddRawSQLText(" ORDER BY " & setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.Key, False) & " ASC")
 
     GetButtonsCommand = builder.BuildDbCommand
 End Function
@@ -440,9 +440,9 @@ Private Function GetVirtualsCommand(dao As DAOHelper, setBySwitchGuid As Object)
 
     Dim builder As New DAOHelper.DAOCommandBuilder(dao)
     builder.AddRawSQLText("SELECT * FROM " & setDeviceVirtualSchema.TableName & " WHERE ")
-    builder.AddRawSQLText(setDeviceVirtualSchema.Fn(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False) & "=")
-    builder.AddSQLParameter(setDeviceVirtualSchema.Fn(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False), setBySwitchGuid, DbType.Guid)
-    builder.AddRawSQLText(" ORDER BY " & setDeviceVirtualSchema.Fn(SetTypeVirtualButton.Fields.Line, False) & " asc, " & setDeviceVirtualSchema.Fn(SetTypeVirtualButton.Fields.Key, False) & " ASC")
+    builder.AddRawSQLText(setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False) & "=")
+    builder.AddSQLParameter(setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False), setBySwitchGuid, DbType.Guid)
+    builder.AddRawSQLText(" ORDER BY " & setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.Line, False) & " asc, " & setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.Key, False) & " ASC")
 
     GetVirtualsCommand = builder.BuildDbCommand
 End Function
@@ -469,7 +469,7 @@ Private Function GetVirtualBtnFeatureCmd(dao As DAOHelper, virtualBtnData As Dat
         For i As Integer = 0 To virtualBtnData.Rows.Count - 1
             ' Each row must have a column named after SetTypeVirtualButton.Fields.Guid, and its
             ' value is bound as a Guid.
-            builder.AddSQLExpression(SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGuid.ToString, "=", virtualBtnData.Rows(i)(SetTypeVirtualButton.Fields.Guid.ToString), DbType.Guid)
+            builder.AddSQLExpression(Common.Schema.SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString, "=", virtualBtnData.Rows(i)(Common.Schema.SetTypeVirtualButton.Fields.Guid.ToString), DbType.Guid)
             If i < virtualBtnData.Rows.Count - 1 Then
                 builder.AddRawSQLText(" OR ")
             End If
@@ -502,8 +502,8 @@ Private Function GetSetTypeBySwitchTypeGuidCommand(dao As DAOHelper, setGuid As 
     builder.AddRawSQLText("SELECT " & setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.Guid, False) & " FROM ")
     builder.AddRawSQLText(setByTypeSchema.TableName & " WHERE " & setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGuid, False) & "=")
     builder.AddSQLParameter(setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
-    builder.AddRawSQLText(" AND " & setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchTypeGuid, False) & "=")
-    builder.AddSQLParameter(setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchTypeGuid, False), switchType, DbType.Int32)
+    builder.AddRawSQLText(" AND " & setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False) & "=")
+    builder.AddSQLParameter(setByTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False), switchType, DbType.Int32)
 
     Return builder.BuildDbCommand
 End Function
@@ -521,7 +521,7 @@ Friend Function GetMinOrMaxKeyForSet(setTypeGuid As Guid, switchType As Integer,
     builder.AddRawSQLText(String.Format("SELECT {0} FROM {1} WHERE ", setBySwitchTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.Guid), setBySwitchTypeSchema.TableName))
     builder.AddSQLExpression(setBySwitchTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGuid), "=", setTypeGuid, DbType.Guid)
     builder.AddRawSQLText(" AND ")
-    builder.AddSQLExpression(setBySwitchTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchTypeGuid), "=", switchType, DbType.Int32)
+    builder.AddSQLExpression(setBySwitchTypeSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType), "=", switchType, DbType.Int32)
 
     Dim setBySwitchTypeGuid = dao.DB.ExecuteScalar(builder.BuildDbCommand)
     ' ExecuteScalar gives Nothing when no link row exists. That case is reported as
@@ -566,9 +566,9 @@ Friend Shared Function GetSetTypeFeatureCategory(setTypeGuid As Guid) As Feature
     ' Intercom and Other both map to FeatureCategory.Other, and any other category returns
     ' Nothing.
     Select Case categoryID
-        Case SetType.CategoryType.Physician : Return FeatureCategory.Physician
-        Case SetType.CategoryType.Pharmacist : Return FeatureCategory.Pharmacist
-        Case SetType.CategoryType.Intercom, SetType.CategoryType.Other : Return FeatureCategory.Other
+        Case Common.Schema.SetType.CategoryType.Physician : Return FeatureCategory.Physician
+        Case Common.Schema.SetType.CategoryType.Pharmacist : Return FeatureCategory.Pharmacist
+        Case Common.Schema.SetType.CategoryType.Intercom, Common.Schema.SetType.CategoryType.Other : Return FeatureCategory.Other
         Case Else : Return Nothing
     End Select
 

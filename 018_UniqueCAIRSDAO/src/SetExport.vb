@@ -66,7 +66,7 @@ Public Class SetExport
         Dim tempModelState As New ModelState("SetExport.LIST.DoSetExport")
         Dim schSettype As New Common.Schema.SetType()
         Dim listOfSomeTypeGUIDs As List(Of Guid)
-        Dim srchItem_settype As New Search.Item(schSettype.Fn(Schema.SetType.Fields.GUID), "=", GUIDVal)
+        Dim srchItem_settype As New Search.Item(schSettype.Fn(Schema.SetType.Fields.GUID), "=", GUIDVal, DbType.Guid)
         Dim schSetTypeBySwitchType As New Common.Schema.SetTypeBySwitchType()
         Dim performAllTheActions As Boolean
 
@@ -104,7 +104,7 @@ Public Class SetExport
             listOfSomeTypeGUIDs.Add(GUIDVal)
 
             ' Rows(0) assumes the GUID matched a set type row.
-            If tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.BaseSetType)) Is DBNull.Value = False Then
+            If tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.Base_Set_Type)) Is DBNull.Value = False Then
                 'then there is a SetType to pull in
 
                 If derivedSetTypeName <> String.Empty Then
@@ -114,13 +114,13 @@ Public Class SetExport
                     ' A Nothing derivedSetTypeName compares equal to String.Empty in VB, so the
                     ' first call reaches this branch. The base set type value is then passed down,
                     ' and only one level of base is allowed.
-                    derivedSetTypeName = tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.BaseSetType)).ToString
+                    derivedSetTypeName = tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.Base_Set_Type)).ToString
 
                     'perform a desired behavior when listOfSomeTypeGUIDs already contains the base set type GUID.
-                    If Not listOfSomeTypeGUIDs.Contains(tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.BaseSetType))) Then
+                    If Not listOfSomeTypeGUIDs.Contains(tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.Base_Set_Type))) Then
                         ' Same model state, so the base set type's records merge into the same
                         ' main dataset.
-                        DoSetExport_GetIndividualSetInfo(p_modelState, tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.BaseSetType)), derivedSetTypeName)
+                        DoSetExport_GetIndividualSetInfo(p_modelState, tempDataSet.Tables(schSettype.TableName).Rows(0).Item(schSettype.Fn(Schema.SetType.Fields.Base_Set_Type)), derivedSetTypeName)
                     End If
                 End If
             End If
@@ -129,17 +129,17 @@ Public Class SetExport
     End Sub
 
     Private Sub DoSetExport_GetIndividualSetInfo_SetTypeBySwitchType(schSetTypeBySwitchType As Common.Schema.SetTypeBySwitchType, ByRef p_tempModelState As ModelState, p_GUIDVal As Guid)
-        DoSelectWithoutDisplay(p_tempModelState, schSetTypeBySwitchType.TableName, New Search.Item(schSetTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID), "=", p_GUIDVal))
+        DoSelectWithoutDisplay(p_tempModelState, schSetTypeBySwitchType.TableName, New Search.Item(schSetTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID), "=", p_GUIDVal, DbType.Guid))
     End Sub
 
     Private Sub DoSetExport_GetIndividualSetInfo_SetTypeButton(ByRef p_tempModelState As ModelState, p_GUIDVal As Guid)
         Dim schSetTypeButton As New Common.Schema.SetTypeButton()
-        DoSelectWithoutDisplay(p_tempModelState, schSetTypeButton.TableName, New Search.Item(schSetTypeButton.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGUID), "=", p_GUIDVal))
+        DoSelectWithoutDisplay(p_tempModelState, schSetTypeButton.TableName, New Search.Item(schSetTypeButton.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGUID), "=", p_GUIDVal, DbType.Guid))
     End Sub
 
     Private Sub DoSetExport_GetIndividualSetInfo_SetTypeImage(ByRef p_tempModelState As ModelState, p_GUIDVal As Guid)
         Dim schSetTypeImage As New Common.Schema.SetTypeImage()
-        DoSelectWithoutDisplay(p_tempModelState, schSetTypeImage.TableName, New Search.Item(schSetTypeImage.Fn(Common.Schema.SetTypeImage.Fields.SetTypeGUID), "=", p_GUIDVal))
+        DoSelectWithoutDisplay(p_tempModelState, schSetTypeImage.TableName, New Search.Item(schSetTypeImage.Fn(Common.Schema.SetTypeImage.Fields.SetTypeGUID), "=", p_GUIDVal, DbType.Guid))
     End Sub
 
     ''' <summary>
@@ -196,7 +196,7 @@ Public Class SetExport
             setRow = setTypeTable.Rows(0)
             GUIDVal = GuidHelper.ObjectToGuid(setRow(p_schSetTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.ExpansionModuleGUID)))
 
-            Dim searchItem As Search.Item = New Search.Item(schExpMod.Fn(Schema.ExpansionModule.Fields.GUID), "=", GUIDVal)
+            Dim searchItem As Search.Item = New Search.Item(schExpMod.Fn(Schema.ExpansionModule.Fields.GUID), "=", GUIDVal, DbType.Guid)
 
             'get the record back.
             DoSelectWithoutDisplay(p_tempModelState, schExpMod.TableName, searchItem)
@@ -211,7 +211,7 @@ Public Class SetExport
                 Dim tRows() As DataRow = tTabl.Select(schSetType.Fn(Schema.SetType.Fields.GUID) & "='" & setRow(p_schSetTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID)).ToString & "'")
                 Dim setName As String = String.Empty
                 If tRows IsNot Nothing AndAlso tRows.Length > 0 Then
-                    setName = Utilities.StringManip.ObjectToCStr(tRows(0)(schSetType.Fn(Schema.SetType.Fields.SetType)))
+                    setName = Utilities.StringManip.ObjectToCStr(tRows(0)(schSetType.Fn(Schema.SetType.Fields.Set_Type_Name)))
                 End If
                 Throw New ApplicationException("The set " & setName & " has a expansion module reference, which does not exist in the database.  Please correct this database error before attempting to export.")
             End If
@@ -271,7 +271,7 @@ Public Class SetExport
         cb.AddRawSQLText("SELECT * ")
         cb.AddRawSQLText(" FROM " & m2.TableName)
         cb.AddRawSQLText(" WHERE ")
-        cb.AddRawSQLText(SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString & "='")
+        cb.AddRawSQLText(Common.Schema.SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString & "='")
         cb.AddRawSQLText(SetTypeVrtualButtonGUID.ToString & "'")
         iAdapter.SelectCommand = cb.BuildDbCommand(True)
 

@@ -52,7 +52,7 @@ Public Class SetMain
         Dim actionClass As IActionClass = New Actions.SetMain
         setts = New DAOBaseHelper(actionClass, "SetMain")
         setts.SourceSchema = New Schema.SetMain
-        setts.AssignmentGUIDFieldName = Schema.Assignment.Fields.SetMainGUID.ToString
+        setts.AssignmentGUIDFieldName = Schema.Assignment.Fields.SetGUID.ToString
         setts.BilledAssignmentAssocSchema = New Schema.BilledAssignmentSetMainAssoc
         setts.UseBilledAssignmentSchemaForDeleteOnly = True
         setts.Displays.InsertUpdate = "SetMain.InsertUpdate"
@@ -369,7 +369,7 @@ Public Class SetMain
         ' This lookup does not receive the connection or transaction passed to this method.
         Dim switchTypeValue As Integer = Switch.DoGetSwitchType(switchGuid)
         Dim extentionType As String = String.Empty
-        If switchTypeValue = DTO.Table.Switch.SwitchType.AvayaCM Then
+        If switchTypeValue = DTO.Table.Switch.SwitchType.Avaya Then
             If setToHybrid Then
                 extentionType = "EKTS"
             Else
@@ -384,7 +384,7 @@ Public Class SetMain
         builder.AddRawSQLText("UPDATE " + setMainSchema.TableName + " SET " + setMainSchema.Fn(Schema.SetMain.Fields.HybridStatus, False) & "=")
         builder.AddSQLParameter(setMainSchema.Fn(Schema.SetMain.Fields.HybridStatus, False), setToHybrid, DbType.Boolean)
 
-        If switchTypeValue = DTO.Table.Switch.SwitchType.AvayaCM Then
+        If switchTypeValue = DTO.Table.Switch.SwitchType.Avaya Then
             builder.AddRawSQLText(", " + setMainSchema.Fn(Schema.SetMain.Fields.ExtensionType, False) & "=")
             builder.AddSQLParameter(setMainSchema.Fn(Schema.SetMain.Fields.ExtensionType, False), extentionType, DbType.String)
         End If
@@ -755,7 +755,7 @@ Public Class SetMain
         sqlAssignmentBuilder.AddFromClause()
         sqlAssignmentBuilder.AddRawSQLText(assignmentSchema.TableName)
         sqlAssignmentBuilder.AddWhereClause()
-        sqlAssignmentBuilder.AddRawSQLText(assignmentSchema.Fn(Schema.Assignment.Fields.SetMainGUID, True) & " IN (")
+        sqlAssignmentBuilder.AddRawSQLText(assignmentSchema.Fn(Schema.Assignment.Fields.SetGUID, True) & " IN (")
         sqlAssignmentBuilder.AddRawSQLText(sqlSubSetMainBuilder.BuildDbCommand(True).CommandText.ToString)
         sqlAssignmentBuilder.AddRawSQLText(")")
         Dim deleteAssignment As DbCommand = sqlAssignmentBuilder.BuildDbCommand(True)
@@ -806,7 +806,7 @@ Public Class SetMain
 
         cmd.AddSelectClause()
         cmd.AddTopClause(1)
-        cmd.AddRawSQLText(Schema.SetType.Fields.CategoryType.ToString)
+        cmd.AddRawSQLText(Schema.SetType.Fields.Set_Category.ToString)
         cmd.AddFromClause()
         cmd.AddInnerJoin(dirLine.TableOrViewName, dirLine.FnSetButtonGUID(False), setButtonSchema.TableOrViewName, setButtonSchema.FnGUID(False), True, Nothing, False)
         cmd.AddInnerJoin(setButtonSchema.TableOrViewName, setButtonSchema.FnSetGUID(False), setMainSchema.TableOrViewName, setMainSchema.FnGUID(False), False, Nothing, False)

@@ -10,7 +10,7 @@ Public Class SetMainScriptHistory
     Private Shared Function Settings() As DAOBaseHelper
         Dim opt As New DAOBaseHelper("SetMainScriptHistory", DAOBaseHelper.Options.None)
 
-        opt.PrimarySortField = Schema.View.SetMainScriptHistory.Fields.STARTTIME.ToString
+        opt.PrimarySortField = Schema.View.SetMainScriptHistory.Fields.Start_Date.ToString
 
         opt.SourceSchema = New Schema.View.SetMainScriptHistory
 
@@ -49,13 +49,13 @@ Public Class SetMainScriptHistory
 
     Protected Overrides Sub DoList(p_modelState As Utilities.ModelState)
         'Set the group
-        Dim grpMain As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_Clause)
+        Dim grpMain As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
 
         'Search for it
         grpMain.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetMainScriptHistory.Fields.SCRIPT_GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
 
         'Get it
-        Dim _listDataSet As DataSet = DoList_WithSearch(p_modelState, grpMain, Nothing)
+        Dim _listDataSet As DataSet = DoList_WithSearch(p_modelState, grpMain)
 
         p_modelState.HashTable.Add("DataSet", _listDataSet)
     End Sub
@@ -75,8 +75,8 @@ Public Class SetMainScriptHistory
         ' already written.
         For i As Integer = 0 To changes.Rows.Count - 1
             Dim dr As DataRow = changes.Rows(i)
-            Dim id As Guid = CType(dr(viewSchema.Fn(Schema.View.SetMainScriptHistory.Fields.SWITCHREQUEST_GUID)), Guid)
-            Dim startDate As DateTime = CDate(dr(viewSchema.Fn(Schema.View.SetMainScriptHistory.Fields.STARTTIME)))
+            Dim id As Guid = CType(dr(viewSchema.Fn(Schema.View.SetMainScriptHistory.Fields.RequestGUID)), Guid)
+            Dim startDate As DateTime = CDate(dr(viewSchema.Fn(Schema.View.SetMainScriptHistory.Fields.Start_Date)))
             UpdateStartDate(id, startDate)
 
         Next
@@ -87,8 +87,8 @@ Public Class SetMainScriptHistory
         Dim dao = New DAOHelper(Nothing, Nothing, Nothing)
         Dim update = New DAOHelper.DAOCommandBuilder(dao)
         ' The column name doubles as the parameter name.
-        update.AddRawSQLText($"UPDATE {requestSchema.TableName} SET {requestSchema.Fn(Schema.SwitchRequest.Fields.PREFERREDSTARTDATETIME, False)} = ")
-        update.AddSQLParameter(requestSchema.Fn(Schema.SwitchRequest.Fields.PREFERREDSTARTDATETIME, False), startDate, DbType.DateTime)
+        update.AddRawSQLText($"UPDATE {requestSchema.TableName} SET {requestSchema.Fn(Schema.SwitchRequest.Fields.StartDate, False)} = ")
+        update.AddSQLParameter(requestSchema.Fn(Schema.SwitchRequest.Fields.StartDate, False), startDate, DbType.DateTime)
 
         update.AddRawSQLText(" WHERE ")
         update.AddSQLExpression(requestSchema.Fn(Schema.SwitchRequest.Fields.GUID, False), "=", requestId, DbType.Guid)
@@ -122,7 +122,7 @@ Public Class SetMainScriptHistory
         Dim update = New DAOHelper.DAOCommandBuilder(dao)
 
         update.AddRawSQLText($"UPDATE {requestSchema.TableName} SET {requestSchema.Fn(Schema.SwitchRequest.Fields.STATUS, False)} = ")
-        update.AddSQLParameter(requestSchema.Fn(Schema.SwitchRequest.Fields.STATUS, False), DTO.Table.SwitchRequest.ProcessStatus.Cancel, DbType.Int32)
+        update.AddSQLParameter(requestSchema.Fn(Schema.SwitchRequest.Fields.STATUS, False), DTO.Table.SwitchRequest.ProcessStatus.Cancelled, DbType.Int32)
         update.AddRawSQLText(" WHERE ")
         update.AddSQLExpression(requestSchema.Fn(Schema.SwitchRequest.Fields.GUID, False), "=", reqId, DbType.Guid)
 

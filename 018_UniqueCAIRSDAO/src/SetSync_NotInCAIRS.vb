@@ -23,19 +23,19 @@ Friend Class SetSync_NotInCAIRS
     ''' --------------------------------------------------------------------------------------------------------------------------------------------------- '''
     '''  That tables GUID and its associated Switch GUID constitute a unique record 
     ''' --------------------------------------------------------------------------------------------------------------------------------------------------- '''
-    Private m_schSetMain As New SetMain
-    Private m_schSetButton As New SetButton
-    Private m_schDirLine As New DirectoryLine
-    Private m_schDirLineProps As New DirectoryLineProperties
+    Private m_schSetMain As New Common.Schema.SetMain
+    Private m_schSetButton As New Common.Schema.SetButton
+    Private m_schDirLine As New Common.Schema.DirectoryLine
+    Private m_schDirLineProps As New Common.Schema.DirectoryLineProperties
     Private m_schFeatures As New View.SetButtonFeaturesDetailed
-    Private m_schSetButtonBFTN As New SetButtonBFTN
+    Private m_schSetButtonBFTN As New Common.Schema.SetButtonBFTN
 
-    Private m_schCpu As New CallPickUpGroupMember
-    Private m_schIntercom As New IntercomGroupMember
-    Private m_schAcd As New AutomaticCallDistributionMember
+    Private m_schCpu As New Common.Schema.CallPickUpGroupMember
+    Private m_schIntercom As New Common.Schema.IntercomGroupMember
+    Private m_schAcd As New Common.Schema.AutomaticCallDistributionMember
 
-    Private m_schAssignAvaya As New Assignment
-    Private m_schBuildingAvaya As New Building
+    Private m_schAssignAvaya As New Common.Schema.Assignment
+    Private m_schBuildingAvaya As New Common.Schema.Building
     Private m_schCrossConnAvaya As New CrossConnect
     Private m_schCrossJackAvaya As New CrossJack
 
@@ -109,7 +109,7 @@ Friend Class SetSync_NotInCAIRS
         m_primaryKey = SyncSharedProcs.PrimaryKey
 
         ''' The New Primary Number Button thing is NOT IN CAIRS
-        m_newPrimaryNumberButton = record(SetMain.Fields.NewPrimaryNumber.ToString).ToString
+        m_newPrimaryNumberButton = record(Common.Schema.SetMain.Fields.NewPrimaryNumber.ToString).ToString
         ' For switch type 2 a non-empty NewPrimaryNumber replaces the looked-up primary key.
         ' CInt throws if that text is not numeric.
         If m_newPrimaryNumberButton <> "" AndAlso m_switchType = 2 Then
@@ -197,7 +197,7 @@ Friend Class SetSync_NotInCAIRS
             sw.Reset()
             sw.Start()
 
-            Dim strBoardNumber As String = record(SetButton.Fields.ButtonNumber.ToString).ToString
+            Dim strBoardNumber As String = record(Common.Schema.SetButton.Fields.ButtonNumber.ToString).ToString
             Dim boardNumber As Integer
             Integer.TryParse(strBoardNumber, boardNumber)
             ' TryParse leaves 0 when the text is blank or not numeric. So "" and "abc" take
@@ -248,7 +248,7 @@ Friend Class SetSync_NotInCAIRS
         timeMessage &= ", Update DataSet: " & time
 
 
-        serviceLog.UpdateMessage("DoNotInCAIRS. " & timeMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+        serviceLog.UpdateMessage("DoNotInCAIRS. " & timeMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
 
     End Sub
 
@@ -279,8 +279,8 @@ Friend Class SetSync_NotInCAIRS
 
         ' GUID must equal the AssignmentGUID written on the cross-connect row; AssignableGUID
         ' ties the assignment to the set.
-        assignmentRow(m_schAssignAvaya.Fn(Assignment.Fields.GUID, False)) = m_AssignAvayaGUID
-        assignmentRow(m_schAssignAvaya.Fn(Assignment.Fields.AssignableGUID, False)) = m_setGUID
+        assignmentRow(m_schAssignAvaya.Fn(Common.Schema.Assignment.Fields.GUID, False)) = m_AssignAvayaGUID
+        assignmentRow(m_schAssignAvaya.Fn(Common.Schema.Assignment.Fields.SetGUID, False)) = m_setGUID
 
         'Add the row
         m_setRecord.Tables(m_schAssignAvaya.TableName).Rows.Add(assignmentRow)
@@ -371,7 +371,7 @@ Friend Class SetSync_NotInCAIRS
         m_setManagMs = Nothing
 
         'Retrieve the set type used by this record so that the record can created inside CAIRS
-        m_setTypeGuid = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(SetMain.Fields.SetTypeGuid, False)))
+        m_setTypeGuid = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetTypeGuid, False)))
         If m_setTypeGuid = Guid.Empty Then
             ' A missing set type stops the record, using the record's Status text as the
             ' message.
@@ -380,11 +380,11 @@ Friend Class SetSync_NotInCAIRS
 
         ' The null check comes before the conversion so a missing switch fails with a clear
         ' message.
-        If record(m_schSetMain.Fn(SetMain.Fields.Switch, False)) Is DBNull.Value Then
+        If record(m_schSetMain.Fn(Common.Schema.SetMain.Fields.Switch, False)) Is DBNull.Value Then
             Throw New Exception("Associated Switch data empty make sure Switch field is associated.")
         End If
 
-        m_switchGuid = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(SetMain.Fields.Switch, False)))
+        m_switchGuid = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(Common.Schema.SetMain.Fields.Switch, False)))
 
         ''Terrible coding here but ... the planets aligned ...get the switch type from passed GUID
         mySyncCommands.SwitchTypeFromSwitch.SwitchGUID = m_switchGuid
@@ -392,14 +392,14 @@ Friend Class SetSync_NotInCAIRS
         m_switchType = mySyncCommands.SwitchTypeFromSwitch.ExecuteScalar()
 
         'Primary Key and button number should be the same for num plan
-        m_buttonNumber = record(m_schSetButton.Fn(SetButton.Fields.ButtonNumber, False))
-        m_buttonType = record(m_schSetButton.Fn(SetButton.Fields.ButtonType, False))
-        m_buttonChannel = record(m_schSetButton.Fn(SetButton.Fields.Channel, False))
+        m_buttonNumber = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber, False))
+        m_buttonType = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType, False))
+        m_buttonChannel = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.Channel, False))
 
         ' The view prefixes GUID columns with their table name, so these read SetMainGUID and
         ' SetButtonGUID.
-        m_setGUID = GuidHelper.ObjectToGuid(record("SetMain" & SetMain.Fields.GUID.ToString))
-        m_portGUID = GuidHelper.ObjectToGuid(record(SetMain.Fields.PortGUID.ToString))
+        m_setGUID = GuidHelper.ObjectToGuid(record("SetMain" & Common.Schema.SetMain.Fields.GUID.ToString))
+        m_portGUID = GuidHelper.ObjectToGuid(record(Common.Schema.SetMain.Fields.PortGUID.ToString))
         m_btnGUID = GuidHelper.ObjectToGuid(record("SetButton" & "GUID"))
         m_AssignAvayaGUID = Guid.Empty
         m_CrossConnAvayaGUID = Guid.Empty
@@ -410,7 +410,7 @@ Friend Class SetSync_NotInCAIRS
         m_RoomAvaya = String.Empty
         m_JackAvaya = String.Empty
 
-        m_primExtension = Convert.ToString(record(View.ConfiguredSetButtonDetails.SpecialFields.PrimaryNumber.ToString))
+        m_primExtension = Convert.ToString(record(View.ConfiguredSetButtonDetails.SpecialFields.PrimaryExtension.ToString))
     End Sub
 
     Private Sub GetSetMainGUID(ByVal mySyncCommands As ConfiguredSetButtonDetails.SyncCommands)
@@ -429,16 +429,16 @@ Friend Class SetSync_NotInCAIRS
         If m_switchType = 5 OrElse (m_switchType = 3 And isXXPort) OrElse (m_switchType = 8 And isXXPort) Then
             Using db As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim primPhoneNumDTOView As New View.PrimaryNumberOnSet()
-                Dim setMainDTOTable As New SetMain()
+                Dim setMainDTOTable As New Common.Schema.SetMain()
                 ' Prep our query
                 Dim b As New DAOHelper.DAOCommandBuilder(db)
                 b.AddRawSQLText(String.Format("SELECT {0} from {1} ", _
-                               primPhoneNumDTOView.Fn(View.PrimaryNumberOnSet.Fields.SetGUID, True), primPhoneNumDTOView.ViewName))
+                               primPhoneNumDTOView.Fn(View.PrimaryNumberOnSet.Fields.GUID, True), primPhoneNumDTOView.ViewName))
                 b.AddRawSQLText(String.Format("JOIN {0} on {1} = {2} ", setMainDTOTable.TableName, _
-                                primPhoneNumDTOView.Fn(View.PrimaryNumberOnSet.Fields.SetGUID, True), setMainDTOTable.Fn(SetMain.Fields.GUID, True)))
+                                primPhoneNumDTOView.Fn(View.PrimaryNumberOnSet.Fields.GUID, True), setMainDTOTable.Fn(Common.Schema.SetMain.Fields.GUID, True)))
                 ' Single quotes in the extension are doubled so the value stays inside the SQL
                 ' string literal.
-                b.AddRawSQLText(String.Format("WHERE {0} = '{1}' and {2} = '{3}'", primPhoneNumDTOView.Fn(View.PrimaryNumberOnSet.Fields.PrimaryNumber, True), m_primExtension.Replace("'", "''"), setMainDTOTable.Fn(SetMain.Fields.Switch, True), m_switchGuid))
+                b.AddRawSQLText(String.Format("WHERE {0} = '{1}' and {2} = '{3}'", primPhoneNumDTOView.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number, True), m_primExtension.Replace("'", "''"), setMainDTOTable.Fn(Common.Schema.SetMain.Fields.Switch, True), m_switchGuid))
                 Using dbCommand As System.Data.Common.DbCommand = b.BuildDbCommand(True)
                     ' ExecuteScalar returns the first column of the first row, so if several
                     ' sets share the number on this switch, the first row returned wins.
@@ -457,11 +457,11 @@ Friend Class SetSync_NotInCAIRS
         Dim db As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
         Dim b As New DAOHelper.DAOCommandBuilder(db)
         Dim myPortDTO As New Schema.PortDetail
-        b.AddRawSQLText("SELECT " & myPortDTO.Fn(PortDetail.Fields.PortNumber, True))
+        b.AddRawSQLText("SELECT " & myPortDTO.Fn(Common.Schema.PortDetail.Fields.Port_Name, True))
         b.AddRawSQLText(" FROM " & myPortDTO.TableName)
         b.AddRawSQLText(" WHERE ")
         b.AddRawSQLText("(")
-        b.AddSQLExpression(myPortDTO.Fn(PortDetail.Fields.NameGUID, False), "=", portGUID, DbType.Guid)
+        b.AddSQLExpression(myPortDTO.Fn(Common.Schema.PortDetail.Fields.GUID, False), "=", portGUID, DbType.Guid)
         b.AddRawSQLText(")")
         Dim myRecord As String
         Using dbCommand As System.Data.Common.DbCommand = b.BuildDbCommand(True)
@@ -514,7 +514,7 @@ Friend Class SetSync_NotInCAIRS
 
         ''If the primary key isn't the same as the button extension update 
         ''dsSetMain primary extension to chnage the Set button to PK
-        If Not (m_primaryKey <> m_buttonNumber OrElse m_buttonType <> Unique.DTO.Table.SetTypeButton.ButtonType.Directory OrElse m_buttonChannel <> 0) OrElse m_setGUID = Guid.Empty Then
+        If Not (m_primaryKey <> m_buttonNumber OrElse m_buttonType <> Unique.DTO.Table.SetTypeButton.ButtonType.Standard OrElse m_buttonChannel <> 0) OrElse m_setGUID = Guid.Empty Then
 
             ''Righto, I'm going to use setGUID to switch between 
             ''adding to the dataset & packing into m_setManagMs.HasTable
@@ -584,7 +584,7 @@ Friend Class SetSync_NotInCAIRS
                 ' GUID is never overwritten, so the loaded set keeps its identity.
                 If m_flds(i).PermName = "GUID" Then
                     Continue For
-                ElseIf m_flds(i).PermName = m_schSetMain.Fn(SetMain.Fields.IsDataRetrived, False) Then
+                ElseIf m_flds(i).PermName = m_schSetMain.Fn(Common.Schema.SetMain.Fields.IsDataRetrived, False) Then
                     ' This field only updated on client side
                     Continue For
                 End If
@@ -593,7 +593,7 @@ Friend Class SetSync_NotInCAIRS
                     ' Values are compared as trimmed text, and only changed ones are written.
                     ' "4001 " and "4001" count as equal.
                     If setMainRow(m_flds(i).PermName).ToString.Trim <> record(m_flds(i).NameInView).ToString.Trim Then
-                        If m_flds(i).PermName = SetMain.Fields.NewPrimaryNumber.ToString AndAlso _
+                        If m_flds(i).PermName = Common.Schema.SetMain.Fields.NewPrimaryNumber.ToString AndAlso _
                         m_switchType = 2 Then
                             ' For switch type 2 a blank import value never clears an existing
                             ' NewPrimaryNumber.
@@ -630,7 +630,7 @@ Friend Class SetSync_NotInCAIRS
 
 
         'Join Keys
-        setButtonRow(m_schSetButton.Fn(SetButton.Fields.SetGUID, False)) = m_setGUID
+        setButtonRow(m_schSetButton.Fn(Common.Schema.SetButton.Fields.SetGUID, False)) = m_setGUID
 
         ' Every call adds a new SetButton row; existing buttons are not looked up here.
         m_setRecord.Tables(m_schSetButton.TableName).Rows.Add(setButtonRow)
@@ -645,7 +645,7 @@ Friend Class SetSync_NotInCAIRS
 
         ' Directory line and properties rows are added only when the record names a number
         ' plan listing.
-        If record(m_schDirLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID, False)) IsNot DBNull.Value Then
+        If record(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, False)) IsNot DBNull.Value Then
 
             Dim dirLinePropsGuid As Guid = PrepDirLineAndUpdate_PrepDirLineProperties(record, mySyncCommands)
             PrepDirLineAndUpdate_PrepDirLine(record, mySyncCommands, dirLineRow, dirLinePropsGuid)
@@ -666,12 +666,12 @@ Friend Class SetSync_NotInCAIRS
         Next
 
         'Join Keys
-        newDirectoryLine(m_schDirLine.Fn(DirectoryLine.Fields.DirectoryLinePropsGUID, False)) = dirLinePropsGUID
-        newDirectoryLine(m_schDirLine.Fn(DirectoryLine.Fields.SetButtonGUID, False)) = m_btnGUID
+        newDirectoryLine(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.DirLinePropsGUID, False)) = dirLinePropsGUID
+        newDirectoryLine(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.SetButtonGUID, False)) = m_btnGUID
 
         'See if there is a Directory line that matches the import definition
         'We will be updating this record later
-        mySyncCommands.DirLineGUIDFromDirectoryLine.NumberPlanListingGUID = GuidHelper.ObjectToGuid(newDirectoryLine(m_schDirLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID, False)))
+        mySyncCommands.DirLineGUIDFromDirectoryLine.NumberPlanListingGUID = GuidHelper.ObjectToGuid(newDirectoryLine(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, False)))
         ' Looks up a directory line already tied to the same number plan listing.
         Dim oldDirLineGUID As Guid = GuidHelper.ObjectToGuid(mySyncCommands.DirLineGUIDFromDirectoryLine.ExecuteScalar())
 
@@ -680,7 +680,7 @@ Friend Class SetSync_NotInCAIRS
 
         If oldDirLineGUID <> Guid.Empty Then
             ''Disassociate the old directory line record from the set button ' is false because this is a new directory line
-            newDirectoryLine(m_schDirLine.Fn(DirectoryLine.Fields.OldSetButtonGUID, False)) = oldDirLineGUID
+            newDirectoryLine(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.SetButtonGUID, False)) = oldDirLineGUID
 
         End If
 
@@ -800,7 +800,7 @@ Friend Class SetSync_NotInCAIRS
     Private Sub PrepCPU(ByVal record As DataRow)
         ' A pickup membership is added only when the record has a group number; the intercom
         ' and ACD steps follow the same rule.
-        If record(m_schCpu.Fn(CallPickUpGroupMember.Fields.CallPickupGroupNumber, False)) IsNot DBNull.Value Then
+        If record(m_schCpu.Fn(Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID, False)) IsNot DBNull.Value Then
             Dim cpuRow As DataRow = m_setRecord.Tables(m_schCpu.TableName).NewRow
 
             For i As Integer = 0 To m_flds.Count - 1
@@ -814,7 +814,7 @@ Friend Class SetSync_NotInCAIRS
             'Join Keys
             cpuRow("GUID") = Guid.NewGuid()
             ' Pickup and intercom memberships join to the button GUID.
-            cpuRow(m_schCpu.Fn(CallPickUpGroupMember.Fields.SetButtonGUID, False)) = m_btnGUID
+            cpuRow(m_schCpu.Fn(Common.Schema.CallPickUpGroupMember.Fields.SetButtonGUID, False)) = m_btnGUID
 
             m_setRecord.Tables(m_schCpu.TableName).Rows.Add(cpuRow)
 
@@ -823,7 +823,7 @@ Friend Class SetSync_NotInCAIRS
     End Sub
 
     Private Sub PrepIntercom(ByVal record As DataRow)
-        If record(m_schIntercom.Fn(IntercomGroupMember.Fields.IntercomGroupNumber, False)) IsNot DBNull.Value Then
+        If record(m_schIntercom.Fn(Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID, False)) IsNot DBNull.Value Then
             Dim cpuRow As DataRow = m_setRecord.Tables(m_schIntercom.TableName).NewRow
 
             For i As Integer = 0 To m_flds.Count - 1
@@ -836,7 +836,7 @@ Friend Class SetSync_NotInCAIRS
 
             'Join Keys
             cpuRow("GUID") = Guid.NewGuid()
-            cpuRow(m_schIntercom.Fn(IntercomGroupMember.Fields.SetButtonGUID, False)) = m_btnGUID
+            cpuRow(m_schIntercom.Fn(Common.Schema.IntercomGroupMember.Fields.SetButtonGUID, False)) = m_btnGUID
 
             m_setRecord.Tables(m_schIntercom.TableName).Rows.Add(cpuRow)
 
@@ -845,7 +845,7 @@ Friend Class SetSync_NotInCAIRS
     End Sub
 
     Private Sub PrepACD(ByVal record As DataRow, ByVal dirLineGUID As Guid)
-        If record(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.AgentGroupNumber, False)) IsNot DBNull.Value Then
+        If record(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.AgentGroupNumber, False)) IsNot DBNull.Value Then
             Dim cpuRow As DataRow = m_setRecord.Tables(m_schAcd.TableName).NewRow
             Dim agentDefault As Boolean?
 
@@ -859,10 +859,10 @@ Friend Class SetSync_NotInCAIRS
 
             'Join Keys
             cpuRow("GUID") = Guid.NewGuid()
-            cpuRow(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.DirectoryLineGUID, False)) = dirLineGUID
+            cpuRow(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.DirectoryLineGUID, False)) = dirLineGUID
             ' A missing or unreadable default-agent flag is stored as False.
-            agentDefault = ConvHelper.TryBoolean(cpuRow(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.DefaultAgentGroupFlag, False)))
-            If Not agentDefault.HasValue Then cpuRow(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.DefaultAgentGroupFlag, False)) = False
+            agentDefault = ConvHelper.TryBoolean(cpuRow(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.DefaultAgentGroupFlag, False)))
+            If Not agentDefault.HasValue Then cpuRow(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.DefaultAgentGroupFlag, False)) = False
 
             m_setRecord.Tables(m_schAcd.TableName).Rows.Add(cpuRow)
 

@@ -12,18 +12,18 @@ Imports Unique.CAIRS.DAO.DataLoader
 Friend Class SetSync_OutOfSync
   Private m_base As DAOBase
 
-  Private m_schSetMain As New SetMain
-  Private m_schSetButton As New SetButton
-  Private m_schDirLine As New DirectoryLine
-  Private m_schDirLineProps As New DirectoryLineProperties
+  Private m_schSetMain As New Common.Schema.SetMain
+  Private m_schSetButton As New Common.Schema.SetButton
+  Private m_schDirLine As New Common.Schema.DirectoryLine
+  Private m_schDirLineProps As New Common.Schema.DirectoryLineProperties
   Private m_schFeatures As New View.SetButtonFeaturesDetailed
-  Private m_schSetButtonBFTN As New SetButtonBFTN
-  Private m_schCpu As New CallPickUpGroupMember
-  Private m_schIntercom As New IntercomGroupMember
-  Private m_schAcd As New AutomaticCallDistributionMember
+  Private m_schSetButtonBFTN As New Common.Schema.SetButtonBFTN
+  Private m_schCpu As New Common.Schema.CallPickUpGroupMember
+  Private m_schIntercom As New Common.Schema.IntercomGroupMember
+  Private m_schAcd As New Common.Schema.AutomaticCallDistributionMember
   Private m_schCrossConnAvaya As New CrossConnect
   Private m_schCrossJackAvaya As New CrossJack
-  Private m_schAssignmentAvaya As New Assignment
+  Private m_schAssignmentAvaya As New Common.Schema.Assignment
 
   Private m_portGUID As Guid
   Private m_setTypeGUID As Guid
@@ -88,10 +88,10 @@ Friend Class SetSync_OutOfSync
     SyncSharedProcs.SwitchType = m_switchType
     SyncSharedProcs.GetPrimaryKey(mySyncCommands)
     m_primaryKey = SyncSharedProcs.PrimaryKey
-    Dim rowValue As String = record(SetMain.Fields.SetButton_CAIRS.ToString).ToString
+    Dim rowValue As String = record(Common.Schema.SetMain.Fields.SetButton_CAIRS.ToString).ToString
     ' For Definity, a non-empty SetButton_CAIRS value takes the place of the key from the shared
     ' procs. CType throws if the value is not numeric.
-    If rowValue <> "" AndAlso m_switchType = SwitchType.Definity Then
+    If rowValue <> "" AndAlso m_switchType = DTO.Table.Switch.SwitchType.Avaya Then
       m_primaryKey = CType(rowValue, Integer)
     End If
     swTime.Stop()
@@ -122,7 +122,7 @@ Friend Class SetSync_OutOfSync
     setButtonRow = setButtonRows(0)
     ' This is the stored button number. PrepSetMain and the billed-name lookup compare it with
     ' m_primaryKey, so only the primary button changes SetMain.
-    Dim btnNumber As Integer = CInt(setButtonRow(m_schSetButton.Fn(SetButton.Fields._Button)))
+    Dim btnNumber As Integer = CInt(setButtonRow(m_schSetButton.Fn(Common.Schema.SetButton.Fields._Button)))
 
     swTime.Reset()
     swTime.Start()
@@ -161,7 +161,7 @@ Friend Class SetSync_OutOfSync
     elapsedMS = swTime.ElapsedMilliseconds
     loggingText = loggingText & ", Update Buttons Features: " & elapsedMS
 
-    If m_switchType = SwitchType.BellSouth_5ESS Then
+    If m_switchType = DTO.Table.Switch.SwitchType.Lucent_5ESS Then
       swTime.Reset()
       swTime.Start()
       Me.AddDeleteButtonBFTN(m_setRecord.Tables(m_schSetButtonBFTN.TableName), _
@@ -170,7 +170,7 @@ Friend Class SetSync_OutOfSync
       swTime.Stop()
       elapsedMS = swTime.ElapsedMilliseconds
       loggingText = loggingText & ", Update Buttons BFTN: " & elapsedMS
-    ElseIf m_switchType = SwitchType.Avaya Then
+    ElseIf m_switchType = DTO.Table.Switch.SwitchType.Avaya Then
       swTime.Reset()
       swTime.Start()
       PrepAvayaCrossConnects(record)
@@ -218,7 +218,7 @@ Friend Class SetSync_OutOfSync
     ' Each figure is milliseconds for one step, for example "DoOutOfSync. Load Initial: 3, Load
     ' Set Management: 12, Update SetMain: 1, ...". The BFTN or Avaya entry appears only for
     ' those switch types.
-    serviceLog.UpdateMessage("DoOutOfSync. " & loggingText, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+    serviceLog.UpdateMessage("DoOutOfSync. " & loggingText, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
   End Sub
 
@@ -273,11 +273,11 @@ Friend Class SetSync_OutOfSync
   Private Sub DoAvayaAssignment(ByVal record As DataRow)
     'make assignment record to attach new Avaya cross con record to the set
     Dim assgnRow As DataRow
-    Dim assgn As New Assignment
+    Dim assgn As New Common.Schema.Assignment
 
     assgnRow = m_setRecord.Tables(assgn.TableName).NewRow
-    assgnRow(assgn.Fn(Assignment.Fields.GUID)) = m_AssignAvayaGUID
-    assgnRow(assgn.Fn(Assignment.Fields.SetGUID)) = m_setGUID
+    assgnRow(assgn.Fn(Common.Schema.Assignment.Fields.GUID)) = m_AssignAvayaGUID
+    assgnRow(assgn.Fn(Common.Schema.Assignment.Fields.SetGUID)) = m_setGUID
     m_setRecord.Tables(assgn.TableName).Rows.Add(assgnRow)
   End Sub
 
@@ -372,11 +372,11 @@ Friend Class SetSync_OutOfSync
 
   Private Sub GetAssignmentRecord()
     Using da As New DAOHelper(Nothing, Nothing, Nothing)
-      Dim assgn As New Assignment
+      Dim assgn As New Common.Schema.Assignment
       Dim cmd As New DAOHelper.DAOCommandBuilder(da)
 
       cmd.AddRawSQLText(String.Format("select * from {0} where ", assgn.TableName))
-      cmd.AddSQLExpression(assgn.Fn(Assignment.Fields.SetGUID), "=", m_setGUID, DbType.Guid)
+      cmd.AddSQLExpression(assgn.Fn(Common.Schema.Assignment.Fields.SetGUID), "=", m_setGUID, DbType.Guid)
       Dim assignRow As DataRow
       ' This row is never added to a table and only holds the two values read below. Tables(...)
       ' needs the Assignment table that AddAdditionalTablesToSet put into the set, so this must
@@ -387,8 +387,8 @@ Friend Class SetSync_OutOfSync
         dt = da.FillDataTable(cmdx, "assgnDt", False, False)
         ' The columns are read by position, so the Assignment table's column order must keep
         ' GUID first and SetGUID third. If the set has no assignment row, Rows(0) throws.
-        assignRow(assgn.Fn(Assignment.Fields.GUID)) = dt.Rows(0).Item(0)
-        assignRow(assgn.Fn(Assignment.Fields.SetGUID)) = dt.Rows(0).Item(2)
+        assignRow(assgn.Fn(Common.Schema.Assignment.Fields.GUID)) = dt.Rows(0).Item(0)
+        assignRow(assgn.Fn(Common.Schema.Assignment.Fields.SetGUID)) = dt.Rows(0).Item(2)
       End Using
       m_AssignAvayaGUID = GuidHelper.ObjectToGuid(assignRow(0))
     End Using
@@ -400,17 +400,17 @@ Friend Class SetSync_OutOfSync
   ''' </summary>
   Private Function DoOutOfSync_GetPrimaryBilledName(ByVal record As DataRow,
                        ByVal mySyncCommands As ConfiguredSetButtonDetails.SyncCommands) As String
-    Dim sm As New SetButton
-    Dim dl As New DirectoryLine
+    Dim sm As New Common.Schema.SetButton
+    Dim dl As New Common.Schema.DirectoryLine
 
-    If record(sm.Fn(SetButton.Fields._Button) & "_CAIRS") Is DBNull.Value Then
+    If record(sm.Fn(Common.Schema.SetButton.Fields._Button) & "_CAIRS") Is DBNull.Value Then
       Return ""
     End If
 
-    Dim btnNumber As Integer = CInt(record(sm.Fn(SetButton.Fields._Button) & "_CAIRS"))
+    Dim btnNumber As Integer = CInt(record(sm.Fn(Common.Schema.SetButton.Fields._Button) & "_CAIRS"))
     If btnNumber = m_primaryKey Then
       Dim dlGUID As Guid
-      dlGUID = GuidHelper.ObjectToGuid(record(dl.Fn(DirectoryLine.Fields.NPLGUID)))
+      dlGUID = GuidHelper.ObjectToGuid(record(dl.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)))
       If dlGUID <> Guid.Empty Then
         mySyncCommands.DirectoryNumberFromDirectoryLine.NumberPlanListingGUID = dlGUID
         Return CStr(mySyncCommands.DirectoryNumberFromDirectoryLine.ExecuteScalar)
@@ -427,15 +427,15 @@ Friend Class SetSync_OutOfSync
     ' The model state is cleared, and the Avaya values are reset for every record. Later steps
     ' can return early and would otherwise read values left over from the previous record.
     m_setManagMs = Nothing
-    m_portGUID = GuidHelper.ObjectToGuid(record(SetMain.Fields.Port.ToString))
-    m_setTypeGUID = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(SetMain.Fields.SetType)))
+    m_portGUID = GuidHelper.ObjectToGuid(record(Common.Schema.SetMain.Fields.Port.ToString))
+    m_setTypeGUID = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetType)))
 
-    m_switchGUID = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(SetMain.Fields.Switch)))
+    m_switchGUID = GuidHelper.ObjectToGuid(record(m_schSetMain.Fn(Common.Schema.SetMain.Fields.Switch)))
     mySyncCommands.SwitchTypeFromSwitch.SwitchGUID = m_switchGUID
     m_switchType = CInt(mySyncCommands.SwitchTypeFromSwitch.ExecuteScalar)
     ' View columns are named with the table name as a prefix, for example SetMainGUID and
     ' SetButtonGUID.
-    m_setGUID = GuidHelper.ObjectToGuid(record("SetMain" & SetMain.Fields.GUID.ToString))
+    m_setGUID = GuidHelper.ObjectToGuid(record("SetMain" & Common.Schema.SetMain.Fields.GUID.ToString))
     m_btnGUID = GuidHelper.ObjectToGuid(record("SetButton" & "GUID"))
     m_AssignAvayaGUID = Guid.Empty
     m_BuildingAvayaGUID = Guid.Empty
@@ -474,8 +474,8 @@ Friend Class SetSync_OutOfSync
             ' GUID and Comment are never overwritten from the switch. SetType is decided
             ' separately below.
             If .PermName = "GUID" Then Continue For
-            If .PermName = m_schSetMain.Fn(SetMain.Fields.Comment) Then Continue For
-            If .PermName = m_schSetMain.Fn(SetMain.Fields.SetType) Then
+            If .PermName = m_schSetMain.Fn(Common.Schema.SetMain.Fields.Comment) Then Continue For
+            If .PermName = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetType) Then
               Continue For
             End If
             If setRow.Table.Columns.Contains(.PermName) AndAlso
@@ -497,8 +497,8 @@ Friend Class SetSync_OutOfSync
       Dim primaryPortTypeTable As DataTable
       ' The base set type comes from the switch column, and the stored form type from the _CAIRS
       ' column.
-      primaryBaseTypeGUID = GuidHelper.ObjectToGuid(record(CType(m_schSetMain.Fn(SetMain.Fields.SetType), String)))
-      primaryFormTypeGUID = GuidHelper.ObjectToGuid(record(CType(m_schSetMain.Fn(SetMain.Fields.SetType), String) & "_CAIRS"))
+      primaryBaseTypeGUID = GuidHelper.ObjectToGuid(record(CType(m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetType), String)))
+      primaryFormTypeGUID = GuidHelper.ObjectToGuid(record(CType(m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetType), String) & "_CAIRS"))
       With myCompareAndSyncCommands
         .SwitchTypeFromSwitch.BaseSetTypeGUID = primaryBaseTypeGUID
         .SwitchTypeFromSwitch.SwitchGUID = m_switchGUID
@@ -509,7 +509,7 @@ Friend Class SetSync_OutOfSync
         If SetType.SetIsEquivalent(primaryPortTypeTable, primaryFormTypeGUID) Then
           'do not update the base type.
         Else
-          setRow(CType(m_schSetMain.Fn(SetMain.Fields.SetType), String)) = primaryBaseTypeGUID
+          setRow(CType(m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetType), String)) = primaryBaseTypeGUID
         End If
       End With
 
@@ -524,7 +524,7 @@ Friend Class SetSync_OutOfSync
         If .TableName = m_schSetButton.TableName Then
           If .PermName = "GUID" Then Continue For
           ' The button's port is never overwritten from the switch record.
-          If .PermName = m_schSetButton.Fn(SetButton.Fields._Port) Then Continue For
+          If .PermName = m_schSetButton.Fn(Common.Schema.SetButton.Fields._Port) Then Continue For
           If setButtonRow.Table.Columns.Contains(.PermName) AndAlso
             record.Table.Columns.Contains(.NameInView) Then
             If setButtonRow(.PermName).ToString.Trim <> record(.NameInView).ToString.Trim Then
@@ -551,7 +551,7 @@ Friend Class SetSync_OutOfSync
     Dim dlProp As DataRow
     ' A numbering plan listing in the record means the line should exist: it is updated or
     ' added. Without one, any existing line and its properties row are deleted.
-    If record(m_schDirLine.Fn(DirectoryLine.Fields.NPLGUID)) IsNot DBNull.Value Then
+    If record(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) IsNot DBNull.Value Then
 
       If dlRows.Length > 0 Then
         'This set button has a directory line so update the existing and related records in the module's
@@ -605,7 +605,7 @@ Friend Class SetSync_OutOfSync
         dlProp = m_setRecord.Tables(m_schDirLineProps.TableName).NewRow
         ' but wait, for all switches, the least common denominator is that the fields occur on the 
         'properties record if only one line appearance is needed.
-        If IndependentDirectoryLinePropertiesRecord(CType(m_switchType, SwitchType)) OrElse
+        If IndependentDirectoryLinePropertiesRecord(CType(m_switchType, DTO.Table.Switch.SwitchType)) OrElse
           m_setRecord.Tables(m_schDirLineProps.TableName).Rows.Count = 0 Then
           For i As Integer = 0 To m_flds.Count - 1
             With m_flds(i)
@@ -631,8 +631,8 @@ Friend Class SetSync_OutOfSync
           End With
         Next
         ' The new line is linked to the properties GUID from the record and to this button.
-        dlRow(m_schDirLine.Fn(DirectoryLine.Fields.Properties)) = dlPropGuid
-        dlRow(m_schDirLine.Fn(DirectoryLine.Fields.Button)) = m_btnGUID
+        dlRow(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.DirLinePropsGUID)) = dlPropGuid
+        dlRow(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.SetButtonGUID)) = m_btnGUID
         m_setRecord.Tables(m_schDirLine.TableName).Rows.Add(dlRow)
 
       End If
@@ -650,7 +650,7 @@ Friend Class SetSync_OutOfSync
 
   End Sub
 
-  Private Function IndependentDirectoryLinePropertiesRecord(ByVal switchType As SwitchType) As Boolean
+  Private Function IndependentDirectoryLinePropertiesRecord(ByVal switchType As DTO.Table.Switch.SwitchType) As Boolean
     Return True
   End Function
 
@@ -665,7 +665,7 @@ Friend Class SetSync_OutOfSync
 
       ' A null CPFGB value means the button has left the pickup group, so the row is deleted.
       ' When a value is present, the row is updated.
-      If record(m_schCpu.Fn(CallPickUpGroupMember.Fields.CPFGB)) IsNot DBNull.Value Then
+      If record(m_schCpu.Fn(Common.Schema.CallPickUpGroupMember.Fields.CPU_Options)) IsNot DBNull.Value Then
 
         For i As Integer = 0 To m_flds.Count - 1
           With m_flds(i)
@@ -686,7 +686,7 @@ Friend Class SetSync_OutOfSync
         cpRow.Delete()
       End If
     Else
-      If record(m_schCpu.Fn(CallPickUpGroupMember.Fields.CPFGB)) IsNot DBNull.Value Then
+      If record(m_schCpu.Fn(Common.Schema.CallPickUpGroupMember.Fields.CPU_Options)) IsNot DBNull.Value Then
         Dim cpRow As DataRow
         cpRow = m_setRecord.Tables(m_schCpu.TableName).NewRow
 
@@ -702,7 +702,7 @@ Friend Class SetSync_OutOfSync
         Next
         ' A new membership gets a fresh GUID and is tied to this button.
         cpRow("GUID") = Guid.NewGuid
-        cpRow(m_schCpu.Fn(CallPickUpGroupMember.Fields.SetButton)) = m_btnGUID
+        cpRow(m_schCpu.Fn(Common.Schema.CallPickUpGroupMember.Fields.SetButtonGUID)) = m_btnGUID
         m_setRecord.Tables(m_schCpu.TableName).Rows.Add(cpRow)
       End If
     End If
@@ -718,7 +718,7 @@ Friend Class SetSync_OutOfSync
 
       ' A null intercom group means the membership ends, so the row is deleted. Otherwise the
       ' row is updated.
-      If record(m_schIntercom.Fn(IntercomGroupMember.Fields.IntercomGroup)) IsNot DBNull.Value Then
+      If record(m_schIntercom.Fn(Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID)) IsNot DBNull.Value Then
 
         For i As Integer = 0 To m_flds.Count - 1
           With m_flds(i)
@@ -739,7 +739,7 @@ Friend Class SetSync_OutOfSync
         icRow.Delete()
       End If
     Else
-      If record(m_schIntercom.Fn(IntercomGroupMember.Fields.IntercomGroup)) IsNot DBNull.Value Then
+      If record(m_schIntercom.Fn(Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID)) IsNot DBNull.Value Then
         Dim icRow As DataRow
         icRow = m_setRecord.Tables(m_schIntercom.TableName).NewRow
 
@@ -754,7 +754,7 @@ Friend Class SetSync_OutOfSync
           End With
         Next
         icRow("GUID") = Guid.NewGuid
-        icRow(m_schIntercom.Fn(IntercomGroupMember.Fields.SetButton)) = m_btnGUID
+        icRow(m_schIntercom.Fn(Common.Schema.IntercomGroupMember.Fields.SetButtonGUID)) = m_btnGUID
         m_setRecord.Tables(m_schIntercom.TableName).Rows.Add(icRow)
       End If
     End If
@@ -767,7 +767,7 @@ Friend Class SetSync_OutOfSync
     ' The lookup is by the directory line GUID set in PrepOrDeleteDirLine, and only the first
     ' match is used.
     acdRows = m_setRecord.Tables(m_schAcd.TableName).Select(
-      m_schAcd.Fn(AutomaticCallDistributionMember.Fields.DirectoryLine) & "='" &
+      m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.DirectoryLine) & "='" &
         m_dirLineGuid.ToString & "'")
 
     Dim acdRow As DataRow = Nothing
@@ -777,7 +777,7 @@ Friend Class SetSync_OutOfSync
 
     ' There are four cases. A skill with no row adds one. A skill with a row updates it. A row
     ' with no skill deletes it. With neither, nothing happens.
-    If record(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.ACDSkill)) IsNot DBNull.Value AndAlso
+    If record(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.ACDSkill)) IsNot DBNull.Value AndAlso
     acdRow Is Nothing Then
       'add the ACD record
       Dim acdRowAddnew As DataRow
@@ -794,12 +794,12 @@ Friend Class SetSync_OutOfSync
         End With
       Next
       acdRowAddnew("GUID") = Guid.NewGuid
-      acdRowAddnew(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.DirectoryLine)) = m_dirLineGuid
+      acdRowAddnew(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.DirectoryLine)) = m_dirLineGuid
       ' A membership added here is never marked as the default instrument.
-      acdRowAddnew(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.IsDefaultInstrument)) = False
+      acdRowAddnew(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.IsDefaultInstrument)) = False
       m_setRecord.Tables(m_schAcd.TableName).Rows.Add(acdRowAddnew)
 
-    ElseIf record(m_schAcd.Fn(AutomaticCallDistributionMember.Fields.ACDSkill)) IsNot DBNull.Value AndAlso
+    ElseIf record(m_schAcd.Fn(Common.Schema.AutomaticCallDistributionMember.Fields.ACDSkill)) IsNot DBNull.Value AndAlso
       acdRow IsNot Nothing Then
 
       For i As Integer = 0 To m_flds.Count - 1

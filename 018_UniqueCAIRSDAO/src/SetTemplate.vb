@@ -157,7 +157,7 @@ Public Class SetTemplate
         Dim qb As New DAOHelper.DAOCommandBuilder(doHelper)
         qb.AddRawSQLText("SELECT * From " & schema.TableName)
         qb.AddRawSQLText(" WHERE ")
-        qb.AddSQLExpression(schema.Fn(Common.Schema.Switch.Fields.RowGUID), "=", switchGUID, DbType.Guid)
+        qb.AddSQLExpression(schema.Fn(Common.Schema.Switch.Fields.GUID), "=", switchGUID, DbType.Guid)
 
         Return qb.BuildDbCommand
 

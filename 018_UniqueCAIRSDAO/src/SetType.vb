@@ -26,7 +26,7 @@ Public Class SetType
     Dim Helper As New DAOBaseHelper("SetType", DAOBaseHelper.Options.None)
     Dim Flds As New Schema.SetType
 
-    Helper.PrimarySortField = Flds.Fn(Schema.SetType.Fields.SetType).ToString
+    Helper.PrimarySortField = Flds.Fn(Schema.SetType.Fields.Set_Type_Name).ToString
     Helper.SourceSchema = Flds
 
     Helper.Actions.SelectKey = "SetType.SELECT"
@@ -75,7 +75,7 @@ Public Class SetType
     Dim possibles As New Group(SearchOperator.OR)
     For Each row As DataRow In dt.Rows
       possibles.AddItemToSearch( _
-        New Item(Schema.SetType.Fields.SetTypeGUID.ToString, "=", row(Schema.SetTypeBySwitchType.Fields.SetTypeGUID.ToString), DbType.Guid))
+        New Item(Schema.SetType.Fields.GUID.ToString, "=", row(Schema.SetTypeBySwitchType.Fields.SetTypeGUID.ToString), DbType.Guid))
     Next
 
     '   Retrieve the matching set types 
@@ -146,9 +146,9 @@ Public Class SetType
     ' Get the guid of the SetType 
     Dim sf As New Schema.SetType
     Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(dao)
-    cmdBuilder.AddRawSQLText("SELECT " & sf.Fn(Schema.SetType.Fields.SetTypeGUID) & " FROM " & sf.TableName)
-    cmdBuilder.AddRawSQLText(" WHERE " & sf.Fn(Schema.SetType.Fields.SetType) & " = ")
-    cmdBuilder.AddSQLParameter(sf.Fn(Schema.SetType.Fields.SetType), setTypeName, DbType.String)
+    cmdBuilder.AddRawSQLText("SELECT " & sf.Fn(Schema.SetType.Fields.GUID) & " FROM " & sf.TableName)
+    cmdBuilder.AddRawSQLText(" WHERE " & sf.Fn(Schema.SetType.Fields.Set_Type_Name) & " = ")
+    cmdBuilder.AddSQLParameter(sf.Fn(Schema.SetType.Fields.Set_Type_Name), setTypeName, DbType.String)
 
     Return cmdBuilder.BuildDbCommand(True)
   End Function
@@ -158,9 +158,9 @@ Public Class SetType
     ' Get the category of the SetType 
     Dim sf As New Schema.SetType
     Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(dao)
-    cmdBuilder.AddRawSQLText("SELECT " & sf.Fn(Schema.SetType.Fields.Category) & " FROM " & sf.TableName)
-    cmdBuilder.AddRawSQLText(" WHERE " & sf.Fn(Schema.SetType.Fields.SetType) & " = ")
-    cmdBuilder.AddSQLParameter(sf.Fn(Schema.SetType.Fields.SetType), setTypeName, DbType.String)
+    cmdBuilder.AddRawSQLText("SELECT " & sf.Fn(Schema.SetType.Fields.Set_Category) & " FROM " & sf.TableName)
+    cmdBuilder.AddRawSQLText(" WHERE " & sf.Fn(Schema.SetType.Fields.Set_Type_Name) & " = ")
+    cmdBuilder.AddSQLParameter(sf.Fn(Schema.SetType.Fields.Set_Type_Name), setTypeName, DbType.String)
 
     Return cmdBuilder.BuildDbCommand(True)
   End Function
@@ -173,9 +173,9 @@ Public Class SetType
     ' Get the category of the SetType 
     Dim sf As New Schema.SetType
     Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(dao)
-    cmdBuilder.AddRawSQLText("SELECT " & sf.Fn(Schema.SetType.Fields.Category) & " FROM " & sf.TableName)
-    cmdBuilder.AddRawSQLText(" WHERE " & sf.Fn(Schema.SetType.Fields.SetTypeGUID) & " = ")
-    cmdBuilder.AddSQLParameter(sf.Fn(Schema.SetType.Fields.SetTypeGUID), setTypeGUID, DbType.Guid)
+    cmdBuilder.AddRawSQLText("SELECT " & sf.Fn(Schema.SetType.Fields.Set_Category) & " FROM " & sf.TableName)
+    cmdBuilder.AddRawSQLText(" WHERE " & sf.Fn(Schema.SetType.Fields.GUID) & " = ")
+    cmdBuilder.AddSQLParameter(sf.Fn(Schema.SetType.Fields.GUID), setTypeGUID, DbType.Guid)
 
     Return cmdBuilder.BuildDbCommand(True)
   End Function

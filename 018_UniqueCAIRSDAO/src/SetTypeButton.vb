@@ -202,12 +202,12 @@ Public Class SetTypeButton
                 , v_schSetButton.TableName _
                 , v_schSetMain.TableName _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False) _
-                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonNumber, False) _
+                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False) _
                 , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False) _
                 , v_schSetTypeBySwitchType.TableName _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SetTypeGUID, False) _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SwitchGUID, False) _
-                , v_schSwitch.Fn(Schema.Switch.Fields.SwitchType, False) _
+                , v_schSwitch.Fn(Schema.Switch.Fields.Switch_Type, False) _
                 , v_schSwitch.TableName _
                 , v_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False) _
                 , v_schSetTypeVirtualButton.TableName _
@@ -250,12 +250,12 @@ Public Class SetTypeButton
                           ") a)" & _
                           ")" _
                 , "GUID" _
-                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonNumber, False) _
+                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False) _
                 , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False) _
                 , v_schSetTypeBySwitchType.TableName _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SetTypeGUID, False) _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SwitchGUID, False) _
-                , v_schSwitch.Fn(Schema.Switch.Fields.SwitchType, False) _
+                , v_schSwitch.Fn(Schema.Switch.Fields.Switch_Type, False) _
                 , v_schSetMain.TableName _
                 , v_schSwitch.TableName _
                 , v_schSetTypeVirtualButton.TableName _
@@ -285,7 +285,7 @@ Public Class SetTypeButton
         Dim ienDestinationButtons = (From r As DataRow In v_dsListButtons.Tables(0).Select()
                                      Order By r.Item("GUID"),
                                          r.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False)),
-                                         r.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonNumber, False))
+                                         r.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False))
                                      Select r).GroupBy(Function(v_r) v_r.Item("GUID"))
 
         ' This request runs only for the DataSet it leaves under "DataSet" in the model state;
@@ -336,7 +336,7 @@ Public Class SetTypeButton
                 ' originals. Setting ButtonNumber next then turns it into a single Modified
                 ' row, not an Added one, whose original value is the button's old number.
                 v_rw.AcceptChanges()
-                v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False)) = v_rwButtonList(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonNumber, False))
+                v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False)) = v_rwButtonList(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False))
                 Try
                     v_schtButton.ProcessRequest(v_ms, m_UserPrivs)
                 Catch ex As Exception
@@ -386,7 +386,7 @@ Public Class SetTypeButton
     Private Sub Do_ExportData(p_modelState As ModelState)
         Dim v_DataTable As DataTable = CType(p_modelState.HashTable.Item("DataTable"), DataTable)
 
-        Dim v_groupChartItems As New Group(SearchOperator.Or_Include)
+        Dim v_groupChartItems As New Group(SearchOperator.[OR])
         For Each v_r As DataRow In v_DataTable.Rows
             v_groupChartItems.AddItemToSearch(New Item(Schema.SetTypeButton.Fields.SetTypeGUID.ToString, "=", v_r.Item(Schema.SetType.Fields.GUID.ToString), DbType.Guid, "", SimpleSqlFunctionType.None))
         Next
@@ -523,7 +523,7 @@ Public Class SetTypeButton
                 m_schSwitch = New Schema.Switch
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim v_builder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(m_daoHelper)
-                v_builder.AddRawSQLText("SELECT " & m_schSwitch.Fn(Schema.Switch.Fields.SwitchType, True) & " FROM " & Schema.Switch.TblName)
+                v_builder.AddRawSQLText("SELECT " & m_schSwitch.Fn(Schema.Switch.Fields.Switch_Type, True) & " FROM " & Schema.Switch.TblName)
                 v_builder.AddRawSQLText(" WHERE ")
                 ' Guid.Empty only fixes the parameter type. SwitchGUID sets the real value
                 ' before each execute.

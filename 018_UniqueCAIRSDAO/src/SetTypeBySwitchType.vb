@@ -111,7 +111,7 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
         Dim search_group As New Unique.Utilities.Search.Group
         Dim l_dataset As DataSet
 
-        search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeBySwitchType.Fields.vb_switchtype_id.ToString, _
+        search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeBySwitchType.Fields.SwitchType.ToString, _
                                                                       Unique.Utilities.Search.SearchOperator.Equals, _
                                                                       l_switchtype, _
                                                                       DbType.Int32))
@@ -141,7 +141,7 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
 
         b.AddRawSQLText("SELECT " & l_schema.Fn(Schema.SetTypeBySwitchType.Fields.guid) & " FROM " & l_schema.TableName)
         b.AddRawSQLText(" WHERE ")
-        b.AddSQLExpression(l_schema.Fn(Schema.SetTypeBySwitchType.Fields.vb_switchtype_id), "=", switchType, DbType.Byte)
+        b.AddSQLExpression(l_schema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType), "=", switchType, DbType.Byte)
         b.AddRawSQLText(" AND (")
         b.AddSQLExpression(l_schema.Fn(Schema.SetTypeBySwitchType.Fields.Ambiguous_GUID), "=", setTypeGUID, DbType.Guid)
         b.AddRawSQLText(" )")

@@ -28,7 +28,7 @@ Public Class SetTypeGroupAllowedHardFeature : Inherits DAOBase
             .Displays.List = "AllowedHardFeatures.InsertUpdate"
             ' The key is switch_feature_id, which is the same column that DoSelect turns into
             ' a drop-down.
-            .PrimaryKeyName = Common.Schema.SetTypeGroupAllowedHardFeature.Fields.switch_feature_id.ToString
+            .PrimaryKeyName = Common.Schema.SetTypeGroupAllowedHardFeature.Fields.CodeGuid.ToString
         End With
     End Function
 
@@ -50,7 +50,7 @@ Public Class SetTypeGroupAllowedHardFeature : Inherits DAOBase
 
         ' The table is found by the name "SetTypeGroupAllowedHardFeature". If the list result
         ' uses another name, Tables returns Nothing and the .Columns call throws.
-        l_Column = l_DataSet.Tables("SetTypeGroupAllowedHardFeature").Columns(Schema.SetTypeGroupAllowedHardFeature.Fields.switch_feature_id.ToString)
+        l_Column = l_DataSet.Tables("SetTypeGroupAllowedHardFeature").Columns(Schema.SetTypeGroupAllowedHardFeature.Fields.CodeGuid.ToString)
         Common.Display.Properties.ColumnIsDropdown(l_Column) = True
         ' The caption is the enum member name with underscores turned into spaces, e.g. "A_B"
         ' becomes "A B".
@@ -63,7 +63,7 @@ Public Class SetTypeGroupAllowedHardFeature : Inherits DAOBase
     Private Function GetFeatureDropDown() As DataTable
         ' The table name comes from the key column's name, tying this table to the column
         ' marked as a drop-down.
-        Dim l_Table As New DataTable(DropDowns.DropDownTableName(Schema.SetTypeGroupAllowedHardFeature.Fields.switch_feature_id.ToString))
+        Dim l_Table As New DataTable(DropDowns.DropDownTableName(Schema.SetTypeGroupAllowedHardFeature.Fields.CodeGuid.ToString))
         Dim dao As New DAOHelper()
         Using cmd As Data.Common.DbCommand = GetFeatureDropDownCmd(dao)
             l_Table.Load((dao.DB.ExecuteReader(cmd)))

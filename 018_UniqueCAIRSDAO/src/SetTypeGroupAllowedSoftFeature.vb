@@ -22,7 +22,7 @@ Public Class SetTypeGroupAllowedSoftFeature : Inherits DAOBase
             .UpdateActionAllowsAllChanges = True
             .Displays.InsertUpdate = "AllowedSoftFeatures.InsertUpdate"
             .Displays.List = "AllowedSoftFeatures.InsertUpdate"
-            .PrimaryKeyName = Common.Schema.SetTypeGroupAllowedSoftFeature.Fields.switch_feature_id.ToString
+            .PrimaryKeyName = Common.Schema.SetTypeGroupAllowedSoftFeature.Fields.CodeGuid.ToString
         End With
     End Function
 
@@ -36,7 +36,7 @@ Public Class SetTypeGroupAllowedSoftFeature : Inherits DAOBase
 
         ' The table is found by the name "SetTypeGroupAllowedSoftFeature". Any other name
         ' makes Tables return Nothing and this line throw.
-        l_Column = l_DataSet.Tables("SetTypeGroupAllowedSoftFeature").Columns(Schema.SetTypeGroupAllowedSoftFeature.Fields.switch_feature_id.ToString)
+        l_Column = l_DataSet.Tables("SetTypeGroupAllowedSoftFeature").Columns(Schema.SetTypeGroupAllowedSoftFeature.Fields.CodeGuid.ToString)
         Common.Display.Properties.ColumnIsDropdown(l_Column) = True
         l_Column.Caption = Schema.SwitchFeatureCode.Fields.Program.ToString.Replace("_"c, " "c)
         p_modelState.HashTable.Add("DataSet", l_DataSet)

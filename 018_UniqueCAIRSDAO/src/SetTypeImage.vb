@@ -25,7 +25,7 @@ Public Class SetTypeImage : Inherits DAOBase
 
             .SourceSchema = New Common.Schema.SetTypeImage
 
-            .PrimaryKeyName = Common.Schema.SetTypeImage.Fields.set_type_guid.ToString
+            .PrimaryKeyName = Common.Schema.SetTypeImage.Fields.SetTypeGUID.ToString
             .UpdateActionAllowsAllChanges = True
             .Displays.InsertUpdate = "SetTypeImage.InsertUpdate"
             .Displays.List = "SetTypeImage.InsertUpdate"
@@ -64,9 +64,9 @@ Public Class SetTypeImage : Inherits DAOBase
 
         For Each l_row As DataRow In l_datatable.Rows
 
-            search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeImage.Fields.set_type_guid.ToString, _
-                                                                          Unique.Utilities.Search.SearchOperator.Equals, _
-                                                                          l_row.Item(Schema.SetType.Fields.set_type_guid.ToString), _
+            search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeImage.Fields.SetTypeGUID.ToString, _
+                                                                          "=", _
+                                                                          l_row.Item(Schema.SetType.Fields.GUID.ToString), _
                                                                           DbType.Guid))
 
         Next
@@ -95,7 +95,7 @@ Public Class SetTypeImage : Inherits DAOBase
             b.AddRawSQLText("DELETE FROM ")
             b.AddRawSQLText(l_schema.TableName)
             b.AddRawSQLText(" WHERE ")
-            b.AddSQLExpression(l_schema.Fn(Schema.SetTypeImage.Fields.set_type_guid), "=", Guid.Empty, DbType.Guid)
+            b.AddSQLExpression(l_schema.Fn(Schema.SetTypeImage.Fields.SetTypeGUID), "=", Guid.Empty, DbType.Guid)
 
             ' Any exception from building or running the command is caught, so DoDelete
             ' returns normally either way.

@@ -92,14 +92,14 @@ Public Class SetTypeManagement
 	Private Sub DoGetExpansionModuleDropdown(ByVal p_modelState As ModelState)
 		Dim SBST As New Common.Schema.SetTypeBySwitchType
 		Dim EM As New Common.Schema.ExpansionModule
-		Dim p_intSwitchType As Integer = CType(p_modelState.HashTable(SBST.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchTypeGUID)), Integer)
+		Dim p_intSwitchType As Integer = CType(p_modelState.HashTable(SBST.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType)), Integer)
 
 		Dim tmpDAOHelper As New DAOHelper
            Dim cmd As DbCommand
 
            Dim build As New DAOHelper.DAOCommandBuilder(tmpDAOHelper)
 
-           build.AddRawSQLText("SELECT " & EM.Fn(Common.Schema.ExpansionModule.Fields.ExpansionModuleGUID) & " AS ValueKEY, ")
+           build.AddRawSQLText("SELECT " & EM.Fn(Common.Schema.ExpansionModule.Fields.GUID) & " AS ValueKEY, ")
            build.AddRawSQLText(EM.Fn(Common.Schema.ExpansionModule.Fields.DisplayKey) & " AS DataVALUE")
            build.AddRawSQLText(" FROM " & EM.TableName)
            build.AddRawSQLText(" WHERE ")
@@ -116,12 +116,12 @@ Public Class SetTypeManagement
        ''' </summary>
        Private Sub DoSetDeviceHasAddOns(ByVal p_modelState As ModelState)
            Dim setTypeSchema As New Common.Schema.SetType
-           Dim p_tmpGUID As Guid = DirectCast(p_modelState.HashTable(setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID)), Guid)
+           Dim p_tmpGUID As Guid = DirectCast(p_modelState.HashTable(setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID)), Guid)
            Dim tmpDAOHelper As New DAOHelper
 
            Dim cmd As DbCommand
            Dim build As New DAOHelper.DAOCommandBuilder(tmpDAOHelper)
-           Dim p_tmpFn As String = setTypeSchema.Fn(Common.Schema.SetType.Fields.BaseSetType)
+           Dim p_tmpFn As String = setTypeSchema.Fn(Common.Schema.SetType.Fields.Base_Set_Type)
 
            build.AddRawSQLText("SELECT count(*) ")
            build.AddRawSQLText("FROM " & setTypeSchema.TableName)
@@ -147,14 +147,14 @@ Public Class SetTypeManagement
            Dim setTypeSchema As New Common.Schema.SetType
 
            If SetTypeGUID = Guid.Empty Then
-               SetTypeGUID = DirectCast(p_modelState.HashTable(setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID)), Guid)
+               SetTypeGUID = DirectCast(p_modelState.HashTable(setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID)), Guid)
            End If
 
            Dim tmpDAOHelper As New DAOHelper
 
            Dim cmd As DbCommand
            Dim build As New DAOHelper.DAOCommandBuilder(tmpDAOHelper)
-           Dim p_tmpFn As String = setTypeSchema.Fn(Common.Schema.SetType.Fields.BaseSetType)
+           Dim p_tmpFn As String = setTypeSchema.Fn(Common.Schema.SetType.Fields.Base_Set_Type)
            Dim rowsAffected As Integer
            Dim isSuccess As Boolean = False
            ' Clears BaseSetType on every set type based on this one. ReturnValue is the row
@@ -418,8 +418,8 @@ Public Class SetTypeManagement
            ' 1 or 7, pairing each key with its SortOrder. A DBNull ButtonType makes CByte throw.
            tmpDST.Tables("DropDown_SetTypeButtonGUID").Clear()
            For Each dr As DataRow In tmpDST.Tables("SetTypeButton").Rows
-               If CByte(dr(Common.Schema.SetTypeButton.Fields.ButtonType.ToString)) = 0 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.ButtonType.ToString)) = 1 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.ButtonType.ToString)) = 7 Then
-                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.SetTypeButtonGUID.ToString), dr(Common.Schema.SetTypeButton.Fields.SortOrder.ToString)})
+               If CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 0 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 1 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 7 Then
+                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeButton.Fields.SortOrder.ToString)})
                End If
            Next
            ' Marks the rebuilt dropdown rows Unchanged so a later GetChanges does not treat them
@@ -467,10 +467,10 @@ Public Class SetTypeManagement
            typeImage.ProcessRequest(modelState4, MyBase.m_UserPrivs)
            tmpDST.Merge(CType(modelState4.HashTable("DataSet"), DataSet))
 
-           Dim setTypeVirtualButtonFeatureGroup As New Search.Group(SearchOperator.OR_)
+           Dim setTypeVirtualButtonFeatureGroup As New Search.Group(SearchOperator.[OR])
 
            For Each dr As DataRow In tmpDST.Tables("SetTypeBySwitchType").Rows
-               setTypeVirtualButtonFeatureGroup.AddItemToSearch(New Item(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString, "=", dr(Common.Schema.SetTypeBySwitchType.Fields.SetTypeBySwitchTypeGUID.ToString), DbType.Guid))
+               setTypeVirtualButtonFeatureGroup.AddItemToSearch(New Item(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString, "=", dr(Common.Schema.SetTypeBySwitchType.Fields.GUID.ToString), DbType.Guid))
            Next
 
            Dim virtualButton As New SetTypeVirtualButton
@@ -482,9 +482,9 @@ Public Class SetTypeManagement
            tmpDST.Merge(CType(modelState5.HashTable("DataSet"), DataSet))
 
 
-           setTypeVirtualButtonFeatureGroup = New Search.Group(SearchOperator.OR_)
+           setTypeVirtualButtonFeatureGroup = New Search.Group(SearchOperator.[OR])
            For Each dr As DataRow In tmpDST.Tables("SetTypeVirtualButton").Rows
-               setTypeVirtualButtonFeatureGroup.AddItemToSearch(New Item(Common.Schema.SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGUID.ToString, "=", dr(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID.ToString), DbType.Guid))
+               setTypeVirtualButtonFeatureGroup.AddItemToSearch(New Item(Common.Schema.SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString, "=", dr(Common.Schema.SetTypeVirtualButton.Fields.GUID.ToString), DbType.Guid))
            Next
 
            Dim virtualButtonFeature As New SetTypeVirtualButtonFeature
@@ -498,13 +498,13 @@ Public Class SetTypeManagement
            ' merged rows are not duplicated.
            tmpDST.Tables("DropDown_SetTypeButtonGUID").Clear()
            For Each dr As DataRow In tmpDST.Tables("SetTypeButton").Rows
-               If CByte(dr(Common.Schema.SetTypeButton.Fields.ButtonType.ToString)) = 0 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.ButtonType.ToString)) = 1 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.ButtonType.ToString)) = 7 Then
-                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.SetTypeButtonGUID.ToString), dr(Common.Schema.SetTypeButton.Fields.SortOrder.ToString)})
+               If CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 0 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 1 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 7 Then
+                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeButton.Fields.SortOrder.ToString)})
                End If
            Next
            tmpDST.Tables("DropDown_VirtualButtonGUID").Clear()
            For Each dr As DataRow In tmpDST.Tables("SetTypeVirtualButton").Rows
-               tmpDST.Tables("DropDown_VirtualButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID.ToString), dr(Common.Schema.SetTypeVirtualButton.Fields.SortOrder.ToString)})
+               tmpDST.Tables("DropDown_VirtualButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeVirtualButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeVirtualButton.Fields.SortOrder.ToString)})
            Next
 
            tmpDST.Tables("DropDown_SetTypeButtonGUID").AcceptChanges()
@@ -591,11 +591,11 @@ Public Class SetTypeManagement
 		Dim build As New DAOHelper.DAOCommandBuilder(tmpDAOHelper)
 		' Returns the first matching key when several set types share the name. With no match,
 		' ExecuteScalar yields Nothing and the result is Guid.Empty.
-		build.AddRawSQLText("SELECT " & ST.Fn(Common.Schema.SetType.Fields.SetTypeGUID))
+		build.AddRawSQLText("SELECT " & ST.Fn(Common.Schema.SetType.Fields.GUID))
 		build.AddRawSQLText(" FROM " & ST.TableName)
 
 		build.AddRawSQLText(" WHERE ")
-		build.AddSQLExpression(ST.Fn(Common.Schema.SetType.Fields.Name), "=", SetTypeName, DbType.String)
+		build.AddSQLExpression(ST.Fn(Common.Schema.SetType.Fields.Set_Type_Name), "=", SetTypeName, DbType.String)
 
 		cmd = build.BuildDbCommand()
 		tmpSetTypeGUID = CType(tmpDAOHelper.DB.ExecuteScalar(cmd), Guid)
@@ -608,7 +608,7 @@ Public Class SetTypeManagement
 	''' instance.
 	''' </summary>
 	Private Sub IsSetTemplateRecordsExist(ByVal p_modelState As Unique.Utilities.ModelState)
-           Dim p_tmpGUID As Guid = DirectCast(p_modelState.HashTable(Common.Schema.SetType.Fields.SetTypeGUID.ToString()), Guid)
+           Dim p_tmpGUID As Guid = DirectCast(p_modelState.HashTable(Common.Schema.SetType.Fields.GUID.ToString()), Guid)
 
            Dim recordsExist As Boolean
 
@@ -723,7 +723,7 @@ Public Class SetTypeManagement
            Dim setMainSchema As New Common.Schema.SetMain
            Dim setTypeSchema As New Common.Schema.SetType
            Dim dummyRowName As String = String.Empty
-           Dim type_GUID As String = CStr(dsSetType.Tables(setTypeSchema.TableName).Rows(0).Item(setTypeSchema.Fn(Common.Schema.SetType.Fields.Name)))
+           Dim type_GUID As String = CStr(dsSetType.Tables(setTypeSchema.TableName).Rows(0).Item(setTypeSchema.Fn(Common.Schema.SetType.Fields.Set_Type_Name)))
 
            Dim tmpDAOHelper As New DAOHelper
            Dim cmd As DbCommand
@@ -753,9 +753,9 @@ Public Class SetTypeManagement
                    newRow = dsTemp.Tables(setTypeSchema.TableName).NewRow
                    For Each c As DataColumn In dsSetType.Tables(setTypeSchema.TableName).Columns
                        Select Case c.ColumnName
-                           Case setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID)
+                           Case setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID)
                                newRow(c.ColumnName) = m_dummySetTypeGUID
-                           Case setTypeSchema.Fn(Common.Schema.SetType.Fields.Name) 'different record name
+                           Case setTypeSchema.Fn(Common.Schema.SetType.Fields.Set_Type_Name) 'different record name
                                dummyRowName = m_DummySetName
                                newRow(c.ColumnName) = dummyRowName
                            Case Else
@@ -778,7 +778,7 @@ Public Class SetTypeManagement
            build.Reset()
            build.AddRawSQLText("DELETE FROM " & setTypeSchema.TableName)
            build.AddRawSQLText(" WHERE ")
-           build.AddSQLExpression(setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), "=", SetTypeGUID, DbType.Guid)
+           build.AddSQLExpression(setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), "=", SetTypeGUID, DbType.Guid)
 
            cmd = build.BuildDbCommand()
            rowCount = tmpDAOHelper.DB.ExecuteNonQuery(cmd)
@@ -822,11 +822,11 @@ Public Class SetTypeManagement
 		build.AddRawSQLText("DELETE FROM " & SetBut.TableName)
 
 		build.AddRawSQLText(" WHERE " & SetBut.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGUID))
-		build.AddRawSQLText(" IN " & "(SELECT " & setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID))
+		build.AddRawSQLText(" IN " & "(SELECT " & setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID))
 		build.AddRawSQLText(" FROM " & setTypeSchema.TableName)
 
 		build.AddRawSQLText(" WHERE ")
-		build.AddSQLExpression(setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), "=", setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), SetTypeGUID, DbType.Guid, True)
+		build.AddSQLExpression(setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), "=", setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), SetTypeGUID, DbType.Guid, True)
 
 		build.AddRawSQLText(")")
 
@@ -859,15 +859,15 @@ Public Class SetTypeManagement
 		build.AddRawSQLText("DELETE FROM " & SBST.TableName)
 
 		build.AddRawSQLText(" WHERE " & SBST.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID))
-		build.AddRawSQLText(" IN (SELECT " & SetBut.TableName & "." & SetBut.Fn(Common.Schema.SetTypeButton.Fields.SetTypeButtonGUID))
+		build.AddRawSQLText(" IN (SELECT " & SetBut.TableName & "." & SetBut.Fn(Common.Schema.SetTypeButton.Fields.GUID))
 		build.AddRawSQLText(" FROM ")
 
 		build.AddRawSQLText(ADOMod.SQLInnerJoin(SetBut.TableName,
 											  SetBut.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGUID),
 											  setTypeSchema.TableName,
-											  setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), True))
+											  setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), True))
 		build.AddRawSQLText(" WHERE ")
-           build.AddSQLExpression(setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), "=", setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), SetTypeGUID, DbType.Guid, True)
+           build.AddSQLExpression(setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), "=", setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), SetTypeGUID, DbType.Guid, True)
 
 		build.AddRawSQLText(")")
 
@@ -900,20 +900,20 @@ Public Class SetTypeManagement
 		Dim build As New DAOHelper.DAOCommandBuilder(tmpDAOHelper)
 		build.AddRawSQLText("DELETE FROM " & SBTF.TableName)
 
-		build.AddRawSQLText(" WHERE " & SBTF.Fn(Common.Schema.SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGUID))
-		build.AddRawSQLText(" IN (SELECT " & SBST.TableName & "." & SBST.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID))
+		build.AddRawSQLText(" WHERE " & SBTF.Fn(Common.Schema.SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID))
+		build.AddRawSQLText(" IN (SELECT " & SBST.TableName & "." & SBST.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID))
 		build.AddRawSQLText(" FROM ")
 
 		build.AddRawSQLText(ADOMod.SQLInnerJoin(SBST.TableName,
 											  SBST.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID),
 											  SetBut.TableName,
-											  SetBut.Fn(Common.Schema.SetTypeButton.Fields.SetTypeButtonGUID), True))
+											  SetBut.Fn(Common.Schema.SetTypeButton.Fields.GUID), True))
 		build.AddRawSQLText(ADOMod.SQLInnerJoin(SetBut.TableName,
 											  SetBut.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGUID),
 											  setTypeSchema.TableName,
-											  setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), False))
+											  setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), False))
 		build.AddRawSQLText(" WHERE ")
-		build.AddSQLExpression(setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), "=", setTypeSchema.Fn(Common.Schema.SetType.Fields.SetTypeGUID), SetTypeGUID, DbType.Guid, True)
+		build.AddSQLExpression(setTypeSchema.TableName & "." & setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), "=", setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID), SetTypeGUID, DbType.Guid, True)
 
 		build.AddRawSQLText(")")
 
@@ -1006,7 +1006,7 @@ Public Class SetTypeManagement
 
 		Dim SBT As New Common.Schema.SetTypeButton
 		Dim SBST As New Common.Schema.SetTypeVirtualButton
-		ImportCoreDataHelper.RemoveOrphanChildRecords(ds.Tables(SBT.TableName), ds.Tables(SBST.TableName), ds.Tables(SBT.TableName).Columns(SBT.Fn(Common.Schema.SetTypeButton.Fields.SetTypeButtonGUID)), ds.Tables(SBST.TableName).Columns(SBST.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID)), helperResults)
+		ImportCoreDataHelper.RemoveOrphanChildRecords(ds.Tables(SBT.TableName), ds.Tables(SBST.TableName), ds.Tables(SBT.TableName).Columns(SBT.Fn(Common.Schema.SetTypeButton.Fields.GUID)), ds.Tables(SBST.TableName).Columns(SBST.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeButtonGUID)), helperResults)
 
 	End Sub
 
@@ -1017,8 +1017,8 @@ Public Class SetTypeManagement
        ''' </summary>
        Private Sub Do_ImportDevices(ByVal p_modelState As Utilities.ModelState)
            Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
-           Dim p_tmpGUID As Guid = CType(p_modelState.HashTable(Common.Schema.SetType.Fields.SetTypeGUID.ToString), Guid)
-           Dim p_tmpName As String = CType(p_modelState.HashTable(Common.Schema.SetType.Fields.Name.ToString), String)
+           Dim p_tmpGUID As Guid = CType(p_modelState.HashTable(Common.Schema.SetType.Fields.GUID.ToString), Guid)
+           Dim p_tmpName As String = CType(p_modelState.HashTable(Common.Schema.SetType.Fields.Set_Type_Name.ToString), String)
 
            Dim tmpDAOHelper As New DAOHelper
            Dim isOperationSuccess As Boolean

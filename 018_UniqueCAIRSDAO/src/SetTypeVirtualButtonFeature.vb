@@ -62,8 +62,8 @@ Public Class SetTypeVirtualButtonFeature : Inherits DAOBase
 
         For Each l_row As DataRow In l_datatable.Rows
 
-            search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeVirtualButtonFeature.Fields.virtual_button_id.ToString, _
-                                                                          Unique.Utilities.Search.SearchOperator.Equals, _
+            search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString, _
+                                                                          "=", _
                                                                           l_row.Item(Schema.SetTypeVirtualButton.Fields.guid.ToString), _
                                                                           DbType.Guid))
 
@@ -91,7 +91,7 @@ Public Class SetTypeVirtualButtonFeature : Inherits DAOBase
 
         ' The table is found by the name "SetTypeVirtualButtonFeature". Any other name makes
         ' this line throw.
-        l_Column = l_DataSet.Tables("SetTypeVirtualButtonFeature").Columns(Schema.SetTypeVirtualButtonFeature.Fields.switch_feature_id.ToString)
+        l_Column = l_DataSet.Tables("SetTypeVirtualButtonFeature").Columns(Schema.SetTypeVirtualButtonFeature.Fields.CodeGUID.ToString)
         Common.Display.Properties.ColumnIsDropdown(l_Column) = True
         l_Column.Caption = Schema.SwitchFeatureCode.Fields.Program.ToString.Replace("_", " ")
 
@@ -109,7 +109,7 @@ Public Class SetTypeVirtualButtonFeature : Inherits DAOBase
     Private Function GetFeatureDropDown(Optional ByVal UseSwitchFeatureTable As Boolean = False) As DataTable
         ' The name is built from the SetTypeGroupAllowedHardFeature field name, which is the
         ' same input the hard-feature DAO uses for its drop-down.
-        Dim l_Table As New DataTable(DropDowns.DropDownTableName(Schema.SetTypeGroupAllowedHardFeature.Fields.switch_feature_id.ToString))
+        Dim l_Table As New DataTable(DropDowns.DropDownTableName(Schema.SetTypeGroupAllowedHardFeature.Fields.CodeGuid.ToString))
         Dim dao As New DAOHelper()
         Using cmd As Data.Common.DbCommand = GetFeatureDropDownCmd(dao, UseSwitchFeatureTable)
             l_Table.Load((dao.DB.ExecuteReader(cmd)))
@@ -138,11 +138,11 @@ Public Class SetTypeVirtualButtonFeature : Inherits DAOBase
             ' switch_feature_id is qualified because both joined tables have that column.
             ' Program and feature_notes are left unqualified.
             b.AddRawSQLText("SwitchFeature.")
-            b.AddRawSQLText(Schema.SwitchFeature.Fields.switch_feature_id.ToString & " AS ValueKEY,")
+            b.AddRawSQLText(Schema.SwitchFeature.Fields.GUID.ToString & " AS ValueKEY,")
             b.AddRawSQLText(Schema.SwitchFeatureCode.Fields.Program.ToString & " AS DataVALUE,")
             b.AddRawSQLText(Schema.SwitchFeature.Fields.feature_notes.ToString)
             b.AddRawSQLText(" FROM ")
-            b.AddRawSQLText(ADOMod.SQLInnerJoin("SwitchFeature", Schema.SwitchFeature.Fields.switch_feature_id.ToString, _
+            b.AddRawSQLText(ADOMod.SQLInnerJoin("SwitchFeature", Schema.SwitchFeature.Fields.GUID.ToString, _
                                                 "SwitchFeatureCode", Schema.SwitchFeatureCode.Fields.feature_code.ToString, _
                                                 True, "SFC", False))
             b.AddRawSQLText(" ORDER BY " & Schema.SwitchFeatureCode.Fields.Program.ToString)

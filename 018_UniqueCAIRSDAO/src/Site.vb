@@ -16,7 +16,7 @@ Public Class Site
     Dim actionKeyParent As String = GetType(CAIRS.Common.Actions.Site).Name
     Dim daoSettings As New DAOBaseHelper(New CAIRS.Common.Actions.Site, actionKeyParent)
 
-    daoSettings.PrimarySortField = CAIRS.Common.Schema.Site.Fields.SiteName.ToString
+    daoSettings.PrimarySortField = CAIRS.Common.Schema.Site.Fields.Site.ToString
     daoSettings.SourceSchema = New CAIRS.Common.Schema.Site
     daoSettings.Displays.InsertUpdate = "Site.InsertUpdate"
     Return daoSettings
@@ -45,8 +45,8 @@ Public Class Site
       associationFieldGUID, _
       DbType.Guid)
 
-    Dim fields As String = s.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID, False)
-    Dim fldSiteName As String = s.Fn(CAIRS.Common.Schema.Site.Fields.SiteName, False)
+    Dim fields As String = s.Fn(CAIRS.Common.Schema.Site.Fields.GUID, False)
+    Dim fldSiteName As String = s.Fn(CAIRS.Common.Schema.Site.Fields.Site, False)
 
     Dim sFieldsForQuery As String = fields & "," & associationFieldName & "," & fldSiteName
 
@@ -77,7 +77,7 @@ Public Class Site
     Dim dt As DataTable = ds.Tables(s.TableName)
 
     Dim associationFieldName As String = String.Empty
-    Dim primaryKeyFieldName As String = s.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID, False)
+    Dim primaryKeyFieldName As String = s.Fn(CAIRS.Common.Schema.Site.Fields.GUID, False)
     ' The association field is the first Guid column, in column order, other than the site key.
     ' If a table has more than one such column, it depends on which one comes first.
     For Each col As DataColumn In dt.Columns
@@ -116,7 +116,7 @@ Public Class Site
       ' This command has a single parameter, the WHERE key, so Item(0) is the site GUID.
       Dim cmdUpdateSiteNull As DbCommand = builder.BuildDbCommand(True)
 
-      Dim usaPrimaryKeyTableIndex As Integer = dt.Columns(s.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID, False)).Ordinal
+      Dim usaPrimaryKeyTableIndex As Integer = dt.Columns(s.Fn(CAIRS.Common.Schema.Site.Fields.GUID, False)).Ordinal
       Dim usaForeignKeyTableIndex As Integer = dt.Columns(associationFieldName).Ordinal
       Dim recCount As Integer
       ' Only added and deleted rows are written, and modified rows are skipped. A deleted row
@@ -206,15 +206,15 @@ Public Class Site
 
     'SELECT
     builder.AddRawSQLText("SELECT DISTINCT ")
-    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteName))
+    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.Site))
     builder.AddCommaToSQLText()
     builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.Holidayset))
     builder.AddCommaToSQLText()
-    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteLevel))
+    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.Site_Level))
     builder.AddCommaToSQLText()
-    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteParentGUID))
+    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.ParentGUID))
     builder.AddCommaToSQLText()
-    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID))
+    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID))
 
     'FROM
     builder.AddRawSQLText(" FROM ")
@@ -226,7 +226,7 @@ Public Class Site
         switchGuid = CType(p_modelState.HashTable("SwitchGUID"), Guid)
         builder.AddRawSQLText(ADOMod.SQLInnerJoin( _
                             sites.TableName, _
-                            sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID), _
+                            sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
                             "SwitchSiteAssoc", _
                             CAIRS.Common.Schema.SwitchSiteAssociation.Fields.SiteGUID.ToString))
       End If
@@ -235,7 +235,7 @@ Public Class Site
           numberPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
           Dim sqlNumberPlanSelect As String = ADOMod.SQLInnerJoin( _
                                       sites.TableName, _
-                                      sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID), _
+                                      sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
                                       "NumberPlanSiteAssociation", _
                                       CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.SiteGUID.ToString)
 
@@ -249,7 +249,7 @@ Public Class Site
           numberPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
           builder.AddRawSQLText(ADOMod.SQLInnerJoin( _
                                   sites.TableName, _
-                                  sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID), _
+                                  sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
                                   "NumberPlanSiteAssociation", _
                                   CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.SiteGuid.ToString))
         End If
@@ -280,7 +280,7 @@ Public Class Site
         applySelectFiltersByUserProfileLimits = False
       End If
       If m_UserPrivs.IsLimitedBySite AndAlso applySelectFiltersByUserProfileLimits Then
-        Dim group As Search.Group = ReturnRecordsAccessibleBySite_CreateSearchGroup(m_UserPrivs, sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID, True))
+        Dim group As Search.Group = ReturnRecordsAccessibleBySite_CreateSearchGroup(m_UserPrivs, sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID, True))
         groupFilter.AddGroupToSearch(group)
       End If
 
@@ -293,7 +293,7 @@ Public Class Site
 
     'ORDER BY
     builder.AddRawSQLText(" ORDER BY ")
-    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.SiteName))
+    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.Site))
     builder.AddCommaToSQLText()
     builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.Holidayset))
 
@@ -308,16 +308,16 @@ Public Class Site
 
   Private Sub DoSiteTree_LoadLevelDropdownIntoSiteDataset(daoHelper As DAOHelper, dsAllowedSites As DataSet)
     Dim builder As DAOHelper.DAOCommandBuilder, sl As New CAIRS.Common.Schema.SiteLevel
-    builder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, sl.Fn(CAIRS.Common.Schema.SiteLevel.Fields.SiteLevelOrder), _
-                                                      New String() {sl.Fn(CAIRS.Common.Schema.SiteLevel.Fields.SiteLevel)}, sl.TableName, True)
+    builder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, sl.Fn(CAIRS.Common.Schema.SiteLevel.Fields.Level_Number), _
+                                                      New String() {sl.Fn(CAIRS.Common.Schema.SiteLevel.Fields.Level_Name)}, sl.TableName, True)
     builder.AddRawSQLText(" ORDER BY ")
-    builder.AddRawSQLText(sl.Fn(CAIRS.Common.Schema.SiteLevel.Fields.SiteLevelOrder))
+    builder.AddRawSQLText(sl.Fn(CAIRS.Common.Schema.SiteLevel.Fields.Level_Number))
 
 
     Dim s As New CAIRS.Common.Schema.Site
     ' The level list is stored in the site dataset under the dropdown name for the SiteLevel
     ' field, ordered by SiteLevelOrder.
-    daoHelper.FillDataset(dsAllowedSites, builder.BuildDbCommand(True), DropDowns.DropDownTableName(s.Fn(CAIRS.Common.Schema.Site.Fields.SiteLevel)), True)
+    daoHelper.FillDataset(dsAllowedSites, builder.BuildDbCommand(True), DropDowns.DropDownTableName(s.Fn(CAIRS.Common.Schema.Site.Fields.Site_Level)), True)
 
   End Sub
 
@@ -333,10 +333,10 @@ Public Class Site
     Dim dtNonRootSites As DataTable = dtAllowedSites.Clone
     dtNonRootSites.TableName = "NonRootSites"
 
-    Dim tableIndexOfParentGuid As Integer = dtAllowedSites.Columns(s.Fn(CAIRS.Common.Schema.Site.Fields.SiteParentGUID)).Ordinal
+    Dim tableIndexOfParentGuid As Integer = dtAllowedSites.Columns(s.Fn(CAIRS.Common.Schema.Site.Fields.ParentGUID)).Ordinal
     Dim parentGuid As Guid
     Dim tableIndexOfSelected As Integer = dtAllowedSites.Columns("Selected").Ordinal
-    Dim tableIndexOfSiteGUID As Integer = dtAllowedSites.Columns(s.Fn(CAIRS.Common.Schema.Site.Fields.SiteGUID)).Ordinal
+    Dim tableIndexOfSiteGUID As Integer = dtAllowedSites.Columns(s.Fn(CAIRS.Common.Schema.Site.Fields.GUID)).Ordinal
     Dim siteGuid As Guid
     Dim guidList As New List(Of Guid)
     ' All GUIDs are collected first so a parent is found no matter where its row appears.
@@ -372,8 +372,8 @@ Public Class Site
     Dim dtNonRootSites As DataTable = dsSites.Tables("NonRootSites")
     ' These ordinals are reused on NonRootSites. That works because both tables were cloned from
     ' the same table and so share the same column order.
-    Dim tableIndexOfSiteGUID As Integer = dtRootSites.Columns(CAIRS.Common.Schema.Site.Fields.SiteGUID.ToString).Ordinal
-    Dim tableIndexOfSiteParentGUID As Integer = dtRootSites.Columns(CAIRS.Common.Schema.Site.Fields.SiteParentGUID.ToString).Ordinal
+    Dim tableIndexOfSiteGUID As Integer = dtRootSites.Columns(CAIRS.Common.Schema.Site.Fields.GUID.ToString).Ordinal
+    Dim tableIndexOfSiteParentGUID As Integer = dtRootSites.Columns(CAIRS.Common.Schema.Site.Fields.ParentGUID.ToString).Ordinal
     ' createConstraints is False, so no unique or foreign key constraints are added. Duplicate
     ' GUIDs or parents outside the table do not throw.
     dsSites.Relations.Add("PrimaryAssociation", dtRootSites.Columns(tableIndexOfSiteGUID), dtNonRootSites.Columns(tableIndexOfSiteParentGUID), False)
@@ -401,8 +401,8 @@ Public Class Site
     ' Copy leaves the tree dataset's Site table unchanged.
     Dim dt As DataTable = dsAllowedSites.Tables("Site").Copy
     dt.TableName = dropTableName
-    dt.Columns(CAIRS.Common.Schema.Site.Fields.SiteName.ToString).ColumnName = "DataVALUE"
-    dt.Columns(CAIRS.Common.Schema.Site.Fields.SiteGUID.ToString).ColumnName = "ValueKEY"
+    dt.Columns(CAIRS.Common.Schema.Site.Fields.Site.ToString).ColumnName = "DataVALUE"
+    dt.Columns(CAIRS.Common.Schema.Site.Fields.GUID.ToString).ColumnName = "ValueKEY"
 
     ' Columns to drop are collected first, because removing items from Columns during the For
     ' Each loop would throw.

@@ -47,7 +47,7 @@ Public Class SiteLevel
         Dim schema As New Common.Schema.SiteLevel
         Dim qb As New DAOHelper.DAOCommandBuilder(db)
 
-        qb.AddRawSQLText("SELECT MAX(" & schema.Fn(Schema.SiteLevel.Fields.SiteLevel) & ") as High ")
+        qb.AddRawSQLText("SELECT MAX(" & schema.Fn(Common.Schema.SiteLevel.Fields.Level_Number) & ") as High ")
         qb.AddRawSQLText(" FROM " & schema.TableName)
         cmd = qb.BuildDbCommand
 
@@ -78,7 +78,7 @@ Public Class SiteLevel
     End Sub
 
     Private Sub Do_Delete(ByVal modelState As ModelState)
-        Dim rowID As Integer = modelState.HashTable(Common.Schema.SiteLevel.Fields.SiteLevel.ToString)
+        Dim rowID As Integer = modelState.HashTable(Common.Schema.SiteLevel.Fields.Level_Number.ToString)
         ' Only the bottom level may go. With levels 1 to 4, deleting 3 is refused while
         ' deleting 4 is allowed.
         Dim highest As Integer = GetNextSiteLevel()
@@ -98,7 +98,7 @@ Public Class SiteLevel
         qb.AddRawSQLText("DELETE ")
         qb.AddRawSQLText(" FROM " & schema.TableName)
         qb.AddRawSQLText(" WHERE ")
-        qb.AddSQLExpression(schema.Fn(Common.Schema.SiteLevel.Fields.SiteLevel), "=", rowID, DbType.Int16)
+        qb.AddSQLExpression(schema.Fn(Common.Schema.SiteLevel.Fields.Level_Number), "=", rowID, DbType.Int16)
 
         cmd = qb.BuildDbCommand
         Try
@@ -129,12 +129,12 @@ Public Class SiteLevel
     End Sub
 
     Private Sub Do_Select(ByVal modelState As ModelState)
-        Dim rowID As Integer = CType(modelState.HashTable(Schema.SiteLevel.Fields.SiteLevel.ToString), Integer)
+        Dim rowID As Integer = CType(modelState.HashTable(Schema.SiteLevel.Fields.Level_Number.ToString), Integer)
         Dim displayBuilder As New DisplayBuilderHelper
         Dim sSchema As New Schema.SiteLevel
         Dim sItem As Utilities.Search.Item
 
-        sItem = New Utilities.Search.Item(sSchema.Fn(Schema.SiteLevel.Fields.SiteLevel), "=", rowID, DbType.Byte)
+        sItem = New Utilities.Search.Item(sSchema.Fn(Schema.SiteLevel.Fields.Level_Number), "=", rowID, DbType.Byte)
         Dim retDs As DataSet = displayBuilder.BuildDisplayDataByUserPrivileges("SiteLevel.InsertUpdate", m_UserPrivs, sItem)
 
         modelState.HashTable("DataSet") = retDs
@@ -174,10 +174,10 @@ Public Class SiteLevel
         Dim qb As DAOHelper.DAOCommandBuilder
 
         qb = New DAOHelper.DAOCommandBuilder(db)
-        qb.AddRawSQLText("SELECT " & schema.TableName & "." & schema.Fn(Schema.SiteLevel.Fields.SiteLevel) & ",")
-        qb.AddRawSQLText(schema.TableName & "." & schema.Fn(Schema.SiteLevel.Fields.SiteLevelName) & " ")
+        qb.AddRawSQLText("SELECT " & schema.TableName & "." & schema.Fn(Common.Schema.SiteLevel.Fields.Level_Number) & ",")
+        qb.AddRawSQLText(schema.TableName & "." & schema.Fn(Common.Schema.SiteLevel.Fields.Level_Name) & " ")
         qb.AddRawSQLText(" FROM " & schema.TableName)
-        qb.AddRawSQLText(" ORDER BY " & schema.TableName & "." & schema.Fn(Schema.SiteLevel.Fields.SiteLevel))
+        qb.AddRawSQLText(" ORDER BY " & schema.TableName & "." & schema.Fn(Common.Schema.SiteLevel.Fields.Level_Number))
         da.SelectCommand = qb.BuildDbCommand
         da.SelectCommand.Connection = conn
         da.Fill(ds)

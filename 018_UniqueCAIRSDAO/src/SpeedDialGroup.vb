@@ -15,7 +15,7 @@ Public Class SpeedDialGroup
         opt.Displays.List = "SpeedDialGroup.InsertUpdate"
 
         ' Groups are tied to their parent set management record through this field.
-        opt.ParentGuidFieldName = Schema.SpeedDialGroup.Fields.SETMANAGEMENT_GUID.ToString
+        opt.ParentGuidFieldName = Schema.SpeedDialGroup.Fields.DirectoryLineGUID.ToString
 
         Return opt
     End Function
@@ -29,12 +29,12 @@ Public Class SpeedDialGroup
     End Sub
 
     Protected Overrides Sub DoSelect(p_modelState As Utilities.ModelState)
-        Dim grpMain As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_Clause)
+        Dim grpMain As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         ' The incoming GUID is a directory line GUID, not a group GUID, and the search may return
         ' zero or several groups.
-        grpMain.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SpeedDialGroup.Fields.DIRECTORYLINE_GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
+        grpMain.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SpeedDialGroup.Fields.DirectoryLineGUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
 
-        Dim _selectDataSet As DataSet = DoList_WithSearch(p_modelState, grpMain, Nothing)
+        Dim _selectDataSet As DataSet = DoList_WithSearch(p_modelState, grpMain)
         p_modelState.HashTable.Add("DataSet", _selectDataSet)
     End Sub
 

@@ -65,13 +65,13 @@ Public Class SpeedDialGroupManagement
 
         Dim ctor As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
 
-        ctor.AddRawSQLText("SELECT " & stbst.Fn(Schema.SetTypeBySwitchType.Fields.SetType_GUID, True) & " FROM SetTypeBySwitchType")
-        ctor.AddRawSQLText(" INNER JOIN " & st.TableName & " ON " & stbst.Fn(Schema.SetTypeBySwitchType.Fields.SetType_GUID, True) & " = " & st.Fn(Schema.SetType.Fields.GUID, True))
+        ctor.AddRawSQLText("SELECT " & stbst.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True) & " FROM SetTypeBySwitchType")
+        ctor.AddRawSQLText(" INNER JOIN " & st.TableName & " ON " & stbst.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True) & " = " & st.Fn(Schema.SetType.Fields.GUID, True))
         ctor.AddRawSQLText(" WHERE ")
 
         ctor.AddSQLExpression(stbst.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False), "=", switchType, DbType.Int32) 'Switch Type
         ctor.AddRawSQLText(" AND ")
-        ctor.AddSQLExpression(st.Fn(Schema.SetType.Fields.CATEGORYTYPE, False), " = ", Schema.SetType.CategoryType.SPEED_DIAL_GROUP, DbType.Int32)
+        ctor.AddSQLExpression(st.Fn(Schema.SetType.Fields.Set_Category, False), " = ", Schema.SetType.CategoryType.SPEED_DIAL_GROUP, DbType.Int32)
 
         Dim cmd As System.Data.Common.DbCommand = ctor.BuildDbCommand(True)
         Return cmd

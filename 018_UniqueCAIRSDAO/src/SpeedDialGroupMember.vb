@@ -29,7 +29,7 @@ Public Class SpeedDialGroupMember
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim baseHelper As New DAOBase.DAOBaseHelper(New Common.Actions.SpeedDialGroupMember, "SpeedDialGroupMember")
         baseHelper.ParentGuidFieldName = Common.Schema.SpeedDialGroupMember.Fields.SpeedDialGroupGuid.ToString
-        baseHelper.PrimarySortField = Common.Schema.SpeedDialGroupMember.Fields.SequenceNum.ToString
+        baseHelper.PrimarySortField = Common.Schema.SpeedDialGroupMember.Fields.Position.ToString
         baseHelper.SourceSchema = New Common.Schema.SpeedDialGroupMember
         baseHelper.Displays.InsertUpdate = "SpeedDialGroupMember.InsertUpdate"
         baseHelper.Displays.List = "SpeedDialGroupMember.InsertUpdate"

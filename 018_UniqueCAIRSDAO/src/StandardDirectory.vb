@@ -20,7 +20,7 @@ Public Class StandardDirectory
 		helper.SourceSchema = New Common.Schema.StandardDirectory
 		helper.Displays.InsertUpdate = "StandardDirectory.InsertUpdate"
 		helper.Displays.ListClass = New Common.Display.Keys.StandardDirectory.DisplayList
-		helper.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.SourceGuid1.ToString
+		helper.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.StandardDirectoryGUID.ToString
 		Return helper
 	End Function
 

@@ -40,7 +40,7 @@ Public Class StandardSetDevice
     Dim mySchema As New CairsSchema.StandardSetDevice
     myHelper.SourceSchema = mySchema
     myHelper.LoadSchemaRuleSet = True
-    myHelper.AssignmentGUIDFieldName = CairsSchema.Assignment.Fields.AssignmentGUID.ToString
+    myHelper.AssignmentGUIDFieldName = CairsSchema.Assignment.Fields.GUID.ToString
 
     myHelper.BilledAssignmentAssocSchema = New CairsSchema.BilledAssignmentStandardSetDeviceAssoc
     myHelper.BilledAssignmentPrimaryNameField = mySchema.Fn(CairsSchema.StandardSetDevice.Fields.SetName, False)
@@ -112,11 +112,11 @@ Public Class StandardSetDevice
                 {1}, 
                 {2}, 
                 {3}, 
-                {4} FROM ", mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetDeviceIdentifier, True), mySchema.Building.Fn(CairsSchema.Building.Fields.BuildingName, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetName, True), mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectIdentifier, True)))
+                {4} FROM ", mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetDeviceIdentifier, True), mySchema.Building.Fn(CairsSchema.Building.Fields.Building_Name, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetName, True), mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectIdentifier, True)))
 
-    myCMD.AddLeftOuterJoin(mySchema.PrimaryData.TableName, mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, False), mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.AssignmentGUID, False), True, Nothing, False)
+    myCMD.AddLeftOuterJoin(mySchema.PrimaryData.TableName, mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, False), mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.GUID, False), True, Nothing, False)
     myCMD.AddLeftOuterJoin(mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.CrossConnectGUID, False), mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectGUID, False), False, Nothing, False)
-    myCMD.AddLeftOuterJoin(mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.BuildingGUID, False), mySchema.Building.TableName, mySchema.Building.Fn(CairsSchema.Building.Fields.BuildingGUID, False), False, Nothing, False)
+    myCMD.AddLeftOuterJoin(mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.BuildingGUID, False), mySchema.Building.TableName, mySchema.Building.Fn(CairsSchema.Building.Fields.GUID, False), False, Nothing, False)
 
     myCMD.AddWhereClause()
     myCMD.AddSQLExpression(mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, True), "=", p_modelState.HashTable("GUID"), DbType.Guid)
@@ -319,7 +319,7 @@ Public Class StandardSetDevice
 
     ' Only CALTETIX, Cisco and Avaya are handled. Any other switch type throws before features or
     ' pending changes are loaded.
-    If deviceSwitchType = DTO.Table.Switch.SwitchType.Caltetix Then
+    If deviceSwitchType = DTO.Table.Switch.SwitchType.CALTETIX_3C Then
       DoLoadDeviceDetail_CALTETIX(p_modelState, mainDTO)
     ElseIf deviceSwitchType = DTO.Table.Switch.SwitchType.Cisco Then
       DoLoadDeviceDetail_Cisco(p_modelState, mainDTO)

@@ -48,7 +48,7 @@ Public Class SubscriberJobDescAssoc
     Dim DAOcommandSubscriberJobDesc As New DAOHelper.DAOCommandBuilder(daoHelper)
 
     DAOcommandSubscriberJobDesc.AddRawSQLText("SELECT * FROM " & subsJobDesc.TableName)
-    DAOcommandSubscriberJobDesc.AddRawSQLText(" WHERE " & subsJobDesc.Fn(SubscriberJobDescription.Fields.GUID_Subscriber) & " = ")
+    DAOcommandSubscriberJobDesc.AddRawSQLText(" WHERE " & subsJobDesc.Fn(SubscriberJobDescription.Fields.SubscriberGUID) & " = ")
     ' The GUID goes in as a typed parameter, not spliced into the SQL text.
     DAOcommandSubscriberJobDesc.AddSQLParameter("subscriberGuid", subsguid, Data.DbType.Guid)
     daosubsJobDescAssoc.SelectCommand = DAOcommandSubscriberJobDesc.BuildDbCommand(True)
@@ -86,9 +86,9 @@ Public Class SubscriberJobDescAssoc
     Dim DAOcommandSubscriberJobDesc As New DAOHelper.DAOCommandBuilder(daoHelper)
 
     ' Spans all subscribers, not one, so each job description appears once.
-    DAOcommandSubscriberJobDesc.AddRawSQLText("SELECT DISTINCT " & subsJobDesc.Fn(SubscriberJobDescription.Fields.JobDesc))
+    DAOcommandSubscriberJobDesc.AddRawSQLText("SELECT DISTINCT " & subsJobDesc.Fn(SubscriberJobDescription.Fields.JobDescription))
     DAOcommandSubscriberJobDesc.AddRawSQLText(" FROM " & subsJobDesc.TableName)
-    DAOcommandSubscriberJobDesc.AddRawSQLText(" ORDER BY " & subsJobDesc.Fn(SubscriberJobDescription.Fields.JobDesc))
+    DAOcommandSubscriberJobDesc.AddRawSQLText(" ORDER BY " & subsJobDesc.Fn(SubscriberJobDescription.Fields.JobDescription))
 
     daosubsJobDescAssoc.SelectCommand = DAOcommandSubscriberJobDesc.BuildDbCommand(True)
     daosubsJobDescAssoc.SelectCommand.Connection = selectCommandDB

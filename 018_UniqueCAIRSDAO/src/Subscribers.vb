@@ -30,9 +30,9 @@ Public Class Subscribers : Inherits DAOBase
             .SourceSchema = New SubscriberMain
             .LoadSchemaRuleSet = True
             .BilledAssignmentAssocSchema = New BilledAssignmentSubscriberAssoc
-            .BilledAssignmentPrimaryNameField = SubscriberMain.Fields.SubscriberUsername.ToString
+            .BilledAssignmentPrimaryNameField = SubscriberMain.Fields.User_Name.ToString
 
-            .ComponentName = SubscriberMain.Fields.SubscriberUsername.ToString
+            .ComponentName = SubscriberMain.Fields.User_Name.ToString
             .Displays.InsertUpdate = "Subscribers.InsertUpdate"
             .Displays.List = "Subscribers.List"
         End With
@@ -151,7 +151,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim view As New SubscriberBillingAccountView
         ' Set before MyBase.DoUpdate so the assignment type is already in the model when the
         ' base update runs.
-        p_modelState.HashTable(BilledAssignment.Fields.AssignType.ToString) = Unique.DTO.Table.BilledAssignment.ItemType.Subscriber
+        p_modelState.HashTable(Common.Schema.BilledAssignment.Fields.AssignType.ToString) = Unique.DTO.Table.BilledAssignment.ItemType.Subscriber
         MyBase.DoUpdate(p_modelState)
         ' Runs after the base save, so it sees the dataset as it was saved.
         SyncUserLookupReference.UpdateFromSubscriberMainDatasetInModel(p_modelState)
@@ -162,8 +162,8 @@ Public Class Subscribers : Inherits DAOBase
         Dim dr As DataRow = dt.Rows(0)
         ' BA_GUID is the billing account and GUID is the subscriber. Despite the variable
         ' names, oldAccountGUID is passed as the account and newAccountGUID as the subscriber.
-        If Not dr(view.Fn(SubscriberBillingAccountView.Fields.BA_GUID)) Is DBNull.Value Then
-            oldAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.BA_GUID))
+        If Not dr(view.Fn(SubscriberBillingAccountView.Fields.GUID)) Is DBNull.Value Then
+            oldAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.GUID))
             newAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.GUID))
             ' Only the message is carried into the UniqueException. The original exception
             ' type and stack trace are not kept.
@@ -197,7 +197,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim originalPortalAccess = ConvHelper.TryBoolean(row(f_PortalAccess.ToString, DataRowVersion.Original), False)
         Dim newPortalAccess = ConvHelper.TryBoolean(row(f_PortalAccess.ToString, DataRowVersion.Current), False)
 
-        Const f_IsAuthorized = SubscriberBillingAccountView.Fields.IsAuthorized
+        Const f_IsAuthorized = SubscriberBillingAccountView.Fields.Authorized
         Dim originalIsAuthorized = ConvHelper.TryBoolean(row(f_IsAuthorized.ToString, DataRowVersion.Original), False)
         Dim newIsAuthorized = ConvHelper.TryBoolean(row(f_IsAuthorized.ToString, DataRowVersion.Current), False)
 
@@ -227,8 +227,8 @@ Public Class Subscribers : Inherits DAOBase
         ' If the view table is absent the association step is skipped. When the table is
         ' present, it must have at least one row.
         If dt IsNot Nothing Then
-            If Not dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.BA_GUID)) Is DBNull.Value Then
-                oldAccountGUID = dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.BA_GUID))
+            If Not dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.GUID)) Is DBNull.Value Then
+                oldAccountGUID = dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.GUID))
                 newAccountGUID = dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.GUID))
                 Try
                     ProcessSubAcctAssoc(oldAccountGUID, newAccountGUID)
@@ -321,13 +321,13 @@ Public Class Subscribers : Inherits DAOBase
     Private Sub DeleteSubAcctAssignment(ByVal subGUID As Guid)
         Dim ds As DataSet = New DataSet
         Dim dao As DAOHelper = New DAOHelper()
-        Dim AcctSubscriberAssoc As New BillingAccountSubscriberAssoc
+        Dim AcctSubscriberAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim m_DataAdapter As System.Data.Common.DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As System.Data.Common.DbConnection = dao.DB.CreateConnection()
         Dim builder = New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("DELETE FROM  " & AcctSubscriberAssoc.TableName)
         builder.AddRawSQLText(" WHERE (")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID), "=", subGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), "=", subGUID, DbType.Guid)
         builder.AddRawSQLText(") ")
         Dim command As System.Data.Common.DbCommand = builder.BuildDbCommand
         dao.DB.ExecuteNonQuery(command)
@@ -341,15 +341,15 @@ Public Class Subscribers : Inherits DAOBase
     Private Sub ChangeSubAcctAssignment(ByVal subGUID As Guid, ByVal acctGUID As Guid)
         Dim ds As DataSet = New DataSet
         Dim dao As DAOHelper = New DAOHelper()
-        Dim AcctSubscriberAssoc As New BillingAccountSubscriberAssoc
+        Dim AcctSubscriberAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim m_DataAdapter As System.Data.Common.DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As System.Data.Common.DbConnection = dao.DB.CreateConnection()
         Dim builder = New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("UPDATE " & AcctSubscriberAssoc.TableName)
         builder.AddRawSQLText(" SET ")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.AcctGUID), "=", acctGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID), "=", acctGUID, DbType.Guid)
         builder.AddRawSQLText(" WHERE (")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID), "=", subGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), "=", subGUID, DbType.Guid)
         builder.AddRawSQLText(") ")
         Dim command As System.Data.Common.DbCommand = builder.BuildDbCommand
         Dim returnValue = dao.DB.ExecuteNonQuery(command)
@@ -367,13 +367,13 @@ Public Class Subscribers : Inherits DAOBase
     Private Sub AddSubAcctAssignment(ByVal subGUID As Guid, ByVal acctGUID As Guid)
         Dim ds As DataSet = New DataSet
         Dim dao As DAOHelper = New DAOHelper()
-        Dim AcctSubscriberAssoc As New BillingAccountSubscriberAssoc
+        Dim AcctSubscriberAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim m_DataAdapter As System.Data.Common.DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As System.Data.Common.DbConnection = dao.DB.CreateConnection()
         Dim builder = New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("INSERT INTO " & AcctSubscriberAssoc.TableName)
-        builder.AddRawSQLText(" (" & AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.AcctGUID))
-        builder.AddRawSQLText(", " & AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID) & ") VALUES (")
+        builder.AddRawSQLText(" (" & AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID))
+        builder.AddRawSQLText(", " & AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID) & ") VALUES (")
         builder.AddRawSQLText("'" & acctGUID.ToString & "', '" & subGUID.ToString & "')")
         Dim command As System.Data.Common.DbCommand = builder.BuildDbCommand
         Dim returnValue = dao.DB.ExecuteNonQuery(command)
@@ -391,13 +391,13 @@ Public Class Subscribers : Inherits DAOBase
     Private Function SubscriberAssigned(ByVal subGUID As Guid) As Boolean
         Dim ds As DataSet = New DataSet
         Dim dao As DAOHelper = New DAOHelper()
-        Dim AcctSubscriberAssoc As New BillingAccountSubscriberAssoc
+        Dim AcctSubscriberAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim m_DataAdapter As System.Data.Common.DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As System.Data.Common.DbConnection = dao.DB.CreateConnection()
         Dim builder = New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("Select * FROM " & AcctSubscriberAssoc.TableName)
         builder.AddRawSQLText(" WHERE (")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID), "=", subGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), "=", subGUID, DbType.Guid)
         builder.AddRawSQLText(") ")
         m_DataAdapter.SelectCommand = builder.BuildDbCommand
         m_DataAdapter.SelectCommand.Connection = conn
@@ -414,13 +414,13 @@ Public Class Subscribers : Inherits DAOBase
     Private Function AccountAssigned(ByVal acctGUID As Guid) As Boolean
         Dim ds As DataSet = New DataSet
         Dim dao As DAOHelper = New DAOHelper()
-        Dim AcctSubscriberAssoc As New BillingAccountSubscriberAssoc
+        Dim AcctSubscriberAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim m_DataAdapter As System.Data.Common.DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As System.Data.Common.DbConnection = dao.DB.CreateConnection()
         Dim builder = New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("Select * FROM " & AcctSubscriberAssoc.TableName)
         builder.AddRawSQLText(" WHERE (")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.AcctGUID), "=", acctGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID), "=", acctGUID, DbType.Guid)
         builder.AddRawSQLText(") ")
         m_DataAdapter.SelectCommand = builder.BuildDbCommand
         m_DataAdapter.SelectCommand.Connection = conn
@@ -436,15 +436,15 @@ Public Class Subscribers : Inherits DAOBase
 
         Dim ds As DataSet = New DataSet
         Dim dao As DAOHelper = New DAOHelper()
-        Dim AcctSubscriberAssoc As New BillingAccountSubscriberAssoc
+        Dim AcctSubscriberAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim m_DataAdapter As System.Data.Common.DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As System.Data.Common.DbConnection = dao.DB.CreateConnection()
         Dim builder = New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("Select * FROM " & AcctSubscriberAssoc.TableName)
         builder.AddRawSQLText(" WHERE (")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.AcctGUID), "=", acctGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID), "=", acctGUID, DbType.Guid)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID), "=", subGUID)
+        builder.AddSQLExpression(AcctSubscriberAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), "=", subGUID, DbType.Guid)
         builder.AddRawSQLText(") ")
         m_DataAdapter.SelectCommand = builder.BuildDbCommand
         m_DataAdapter.SelectCommand.Connection = conn
@@ -471,7 +471,7 @@ Public Class Subscribers : Inherits DAOBase
             info.SubGuid = subGUID
             ' IsPortalAdmin must not be NULL for a matching row; a DBNull does not convert to
             ' Boolean.
-            info.IsPortalAdmin = ds.Tables(0).Rows(0).Item(SUBMain.Fn(SubscriberMain.Fields.IsPortalAdmin))
+            info.IsPortalAdmin = ds.Tables(0).Rows(0).Item(SUBMain.Fn(SubscriberMain.Fields.Is_Portal_Administrator))
         Else
             ' database did not return a subscriber for the user name
         End If
@@ -481,11 +481,11 @@ Public Class Subscribers : Inherits DAOBase
     Private Function GetSubIntoFromUserNameCommand(ByVal daoHelper As DAOHelper, ByVal username As String) As System.Data.Common.DbCommand
         Dim SUBMain As New SubscriberMain
         Dim builder = New DAOHelper.DAOCommandBuilder(daoHelper)
-        builder.AddRawSQLText("SELECT " & SUBMain.Fn(SubscriberMain.Fields.GUID) & "," & SUBMain.Fn(SubscriberMain.Fields.IsPortalAdmin))
+        builder.AddRawSQLText("SELECT " & SUBMain.Fn(SubscriberMain.Fields.GUID) & "," & SUBMain.Fn(SubscriberMain.Fields.Is_Portal_Administrator))
         builder.AddRawSQLText(" FROM " & SUBMain.TableName)
         builder.AddRawSQLText(" WHERE ")
         ' The user name is sent as a String parameter.
-        builder.AddSQLExpression(SUBMain.Fn(SubscriberMain.Fields.SubscriberUsername), "=", username, DbType.String)
+        builder.AddSQLExpression(SUBMain.Fn(SubscriberMain.Fields.User_Name), "=", username, DbType.String)
         Return builder.BuildDbCommand
 
     End Function
@@ -514,7 +514,7 @@ Public Class Subscribers : Inherits DAOBase
         Return _
             GuidHelper.ObjectToGuid( _
                 ExecuteScalarByRecord(SUBMain.TableName, _
-                                      SUBMain.Fn(SubscriberMain.Fields.SUB_Site_GUID), _
+                                      SUBMain.Fn(SubscriberMain.Fields.SiteGUID), _
                                       subscriberGuid, _
                                       "GUID")
             )
@@ -557,13 +557,13 @@ Public Class Subscribers : Inherits DAOBase
 
 
     Private Function GetRMProfileSitePrivileges(ByVal resourceManagerGuid As Guid) As Collections.Generic.Dictionary(Of Guid, Guid)
-        Dim SiteMain As New Site
+        Dim SiteMain As New Common.Schema.Site
 
         Return _
             GetGenericManagerProfileLimitByPrivileges(resourceManagerGuid, _
                                                       SiteMain.TableName, _
-                                                      SiteMain.Fn(Site.Fields.SiteResourceManager), _
-                                                      SiteMain.Fn(Site.Fields.GUID))
+                                                      SiteMain.Fn(Common.Schema.Site.Fields.ResourceManagerGUID), _
+                                                      SiteMain.Fn(Common.Schema.Site.Fields.GUID))
 
     End Function
 
@@ -596,7 +596,7 @@ Public Class Subscribers : Inherits DAOBase
             GetGenericManagerProfileLimitByPrivileges(TCOGuid, _
                                                       TCOAccountAssoc.TableName, _
                                                       TCOAccountAssoc.Fn(TCODirectAccountAssoc.Fields.TCOGUID), _
-                                                      TCOAccountAssoc.Fn(TCODirectAccountAssoc.Fields.AcctGUID))
+                                                      TCOAccountAssoc.Fn(TCODirectAccountAssoc.Fields.AccountGUID))
 
     End Function
 
@@ -668,7 +668,7 @@ Public Class Subscribers : Inherits DAOBase
 
         ' user supplied filter for SubscriberDisabled is only applicable to this view.
         Dim disabledStatus = New Group(SearchOperator.OR)
-        disabledStatus.AddItemToSearch(New Item("Disabled", ItemOperator.Equals, False))
+        disabledStatus.AddItemToSearch(New Item("Disabled", Operative.Equal, False))
         disabledStatus.AddItemToSearch(New Item("Disabled", " IS ", System.DBNull.Value))
         searchGroup.AddGroupToSearch(disabledStatus)
 
@@ -701,7 +701,7 @@ Public Class Subscribers : Inherits DAOBase
             builder = Me.GetListBySiteCommand(dao, p_modelState.HashTable("GUID"))
             dvPreCodesList = dao.DB.ExecuteDataSet(builder)
             Dim displayBuilder As DisplayBuilder = New DisplayBuilder(New DAOHelper(), String.Empty)
-            displayBuilder.FillPropertiesWithoutDisplay(dvPreCodesList, New SubscriberMain, , , m_UserPrivs, p_modelState)
+            displayBuilder.FillPropertiesWithoutDisplay(dvPreCodesList, New SubscriberMain, Nothing, Nothing, m_UserPrivs, p_modelState)
             p_modelState.HashTable.Add("DataSet", dvPreCodesList)
         Catch ex As Exception
             p_modelState.Exception = ex
@@ -718,7 +718,7 @@ Public Class Subscribers : Inherits DAOBase
         builder.AddRawSQLText(" WHERE ")
         ' The column name comes from the enum member name, so it must match the SubscriberMain
         ' column exactly.
-        builder.AddSQLExpression(Common.Schema.SubscriberMain.Fields.SUB_Site_GUID.ToString, "=", siteGuid, DbType.Guid)
+        builder.AddSQLExpression(Common.Schema.SubscriberMain.Fields.SiteGUID.ToString, "=", siteGuid, DbType.Guid)
         Return builder.BuildDbCommand
     End Function
 
@@ -741,7 +741,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim dao As DAOHelper = New DAOHelper()
         Dim DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
         DAOCommandBuilder.AddRawSQLText("SELECT * " & "FROM " & SUBMain.TableName & " WHERE ")
-        DAOCommandBuilder.AddSQLExpression(SUBMain.Fn(SubscriberMain.Fields.GUID), "=", subGuid)
+        DAOCommandBuilder.AddSQLExpression(SUBMain.Fn(SubscriberMain.Fields.GUID), "=", subGuid, DbType.Guid)
         Dim command As System.Data.Common.DbCommand = DAOCommandBuilder.BuildDbCommand
         ds = dao.DB.ExecuteDataSet(command)
         ' Renamed so consumers can find the table by its table name instead of the default
@@ -754,12 +754,12 @@ Public Class Subscribers : Inherits DAOBase
     ''' Removes every billing-account link for the subscriber. No matching row is not an error.
     ''' </summary>
     Private Sub Do_RemoveAccountFromSubscriber(ByVal p_modelState As ModelState)
-        Dim BillAcctSubAssoc As New BillingAccountSubscriberAssoc
+        Dim BillAcctSubAssoc As New Common.Schema.BillingAccountSubscriberAssoc
         Dim subGuid As Guid = p_modelState.HashTable("SubscriberGUID")
         Dim dao As DAOHelper = New DAOHelper()
         Dim DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
         DAOCommandBuilder.AddRawSQLText("DELETE FROM " & BillAcctSubAssoc.TableName & " WHERE ")
-        DAOCommandBuilder.AddSQLExpression(BillAcctSubAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID), "=", subGuid)
+        DAOCommandBuilder.AddSQLExpression(BillAcctSubAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), "=", subGuid, DbType.Guid)
         Dim command As System.Data.Common.DbCommand = DAOCommandBuilder.BuildDbCommand
         dao.DB.ExecuteNonQuery(command)
     End Sub
@@ -773,7 +773,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim dao As DAOHelper = New DAOHelper()
         Dim DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
         DAOCommandBuilder.AddRawSQLText("SELECT * " & "FROM " & SubBillingAcctView.ViewName & " WHERE ")
-        DAOCommandBuilder.AddSQLExpression(SubBillingAcctView.Fn(SubscriberBillingAccountView.Fields.GUID), "=", subGuid)
+        DAOCommandBuilder.AddSQLExpression(SubBillingAcctView.Fn(SubscriberBillingAccountView.Fields.GUID), "=", subGuid, DbType.Guid)
         Dim command As System.Data.Common.DbCommand = DAOCommandBuilder.BuildDbCommand
         ds = dao.DB.ExecuteDataSet(command)
         ds.Tables(0).TableName = SubBillingAcctView.ViewName
@@ -839,9 +839,9 @@ Public Class Subscribers : Inherits DAOBase
         Dim command As System.Data.Common.DbCommand
         Dim daoDS As New DataSet
         DAOCommandBuilder.AddRawSQLText(" SELECT ")
-        DAOCommandBuilder.AddRawSQLText(SubscriberMain.Fn(SubscriberMain.Fields.SubscriberLastName, True))
+        DAOCommandBuilder.AddRawSQLText(SubscriberMain.Fn(SubscriberMain.Fields.Last_Name, True))
         DAOCommandBuilder.AddRawSQLText(" + SPACE(2) + ")
-        DAOCommandBuilder.AddRawSQLText(SubscriberMain.Fn(SubscriberMain.Fields.SubscriberFirstName, True) & " AS OWNERNAME FROM ")
+        DAOCommandBuilder.AddRawSQLText(SubscriberMain.Fn(SubscriberMain.Fields.First_Name, True) & " AS OWNERNAME FROM ")
         DAOCommandBuilder.AddRawSQLText(SubscriberMain.TableName & " WHERE ")
         DAOCommandBuilder.AddSQLExpression(SubscriberMain.Fn(SubscriberMain.Fields.GUID, True), _
                                            " = ", SubscriberMain.Fn(SubscriberMain.Fields.GUID), _
@@ -864,7 +864,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim TCOMain As New TCOMain
         Dim OrgData As New OrgData
         Dim OrgLevel As New OrgLevel
-        Dim OrgTCOAssooc As New OrgTCOAssoc
+        Dim OrgTCOAssooc As New Common.Schema.OrgTCOAssoc
         Dim tcoSubs As New TCOSubscribers
         Dim DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
         Dim command As System.Data.Common.DbCommand
@@ -872,18 +872,18 @@ Public Class Subscribers : Inherits DAOBase
         DAOCommandBuilder.AddRawSQLText(" SELECT ")
         DAOCommandBuilder.AddRawSQLText(OrgData.Fn(OrgData.Fields.OrgDataBasicName, True) & " AS OWNERNAME ")
         DAOCommandBuilder.AddRawSQLText("FROM ")
-        DAOCommandBuilder.AddRawSQLText(SQLLeftOuterJoin(OrgData.TableName, _
+        DAOCommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLLeftOuterJoin(OrgData.TableName, _
                                                          OrgData.Fn(OrgData.Fields.GUID), _
                                                          OrgTCOAssooc.TableName, _
-                                                         OrgTCOAssooc.Fn(OrgTCOAssoc.Fields.OrganizationGUID), _
+                                                         OrgTCOAssooc.Fn(Common.Schema.OrgTCOAssoc.Fields.OrganizationGUID), _
                                                          True))
-        DAOCommandBuilder.AddRawSQLText(SQLInnerJoin(OrgTCOAssooc.TableName, _
-                                                     OrgTCOAssooc.Fn(OrgTCOAssoc.Fields.TCOGUID), _
-                                                     TCOMain.TableName, _
-                                                     TCOMain.Fn(TCOMain.Fields.GUID), _
+        DAOCommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(OrgTCOAssooc.TableName, _
+                                                     OrgTCOAssooc.Fn(Common.Schema.OrgTCOAssoc.Fields.TCOGUID), _
+                                                     Common.Schema.TCOMain.TblName, _
+                                                     New Common.Schema.TCOMain().Fn(Common.Schema.TCOMain.Fields.GUID), _
                                                      True))
-        DAOCommandBuilder.AddRawSQLText(SQLInnerJoin(TCOMain.TableName, _
-                                                     TCOMain.Fn(TCOMain.Fields.GUID), _
+        DAOCommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(Common.Schema.TCOMain.TblName, _
+                                                     New Common.Schema.TCOMain().Fn(Common.Schema.TCOMain.Fields.GUID), _
                                                      tcoSubs.TableName, _
                                                      tcoSubs.Fn(TCOSubscribers.Fields.TCOGUID)))
         Dim foundSubGroup As New Group(SearchOperator.AND)
@@ -919,14 +919,14 @@ Public Class Subscribers : Inherits DAOBase
     Private Function GetSubscriberAccountInfo(ByVal daoHelper As DAOHelper, ByVal subscriberGuid As Guid, ByVal billFromDate As System.DateTime, ByVal billToDate As System.DateTime) As System.Data.Common.DbCommand
         Dim DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
         Dim BillHistory As New BilledHistory
-        Dim BillAcct As New BillingAccount
-        Dim BillAcctSubAssoc As New BillingAccountSubscriberAssoc
+        Dim BillAcct As New Common.Schema.BillingAccount
+        Dim BillAcctSubAssoc As New Common.Schema.BillingAccountSubscriberAssoc
 
         ' DISTINCT collapses identical account/charge rows produced by the joins.
         DAOCommandBuilder.AddRawSQLText("SELECT DISTINCT ")
-        DAOCommandBuilder.AddRawSQLText(BillAcct.Fn(BillingAccount.Fields.GUID, True))
+        DAOCommandBuilder.AddRawSQLText(BillAcct.Fn(Common.Schema.BillingAccount.Fields.GUID, True))
         DAOCommandBuilder.AddCommaToSQLText()
-        DAOCommandBuilder.AddRawSQLText(BillAcct.Fn(BillingAccount.Fields.ACCOUNT_NUMBER, True))
+        DAOCommandBuilder.AddRawSQLText(BillAcct.Fn(Common.Schema.BillingAccount.Fields.ACCOUNT_NUMBER, True))
         DAOCommandBuilder.AddCommaToSQLText()
         DAOCommandBuilder.AddRawSQLText(BillHistory.Fn(BilledHistory.Fields.BilledSubscriberCharges, True))
         DAOCommandBuilder.AddCommaToSQLText()
@@ -935,16 +935,16 @@ Public Class Subscribers : Inherits DAOBase
         DAOCommandBuilder.AddRawSQLText(BillHistory.Fn(BilledHistory.Fields.BilledMemo2, True))
         DAOCommandBuilder.AddRawSQLText(" FROM " & BillHistory.TableName)
         DAOCommandBuilder.AddRawSQLText(" INNER JOIN " & BillAcct.TableName & " ON ")
-        DAOCommandBuilder.AddRawSQLText(BillHistory.Fn(BilledHistory.Fields.AcctGUID, True) & " = " & _
-                                        BillAcct.Fn(BillingAccount.Fields.GUID, True))
+        DAOCommandBuilder.AddRawSQLText(BillHistory.Fn(BilledHistory.Fields.BillingAccountGUID, True) & " = " & _
+                                        BillAcct.Fn(Common.Schema.BillingAccount.Fields.GUID, True))
         DAOCommandBuilder.AddRawSQLText(" INNER JOIN " & BillAcctSubAssoc.TableName & " ON ")
-        DAOCommandBuilder.AddRawSQLText(BillAcct.Fn(BillingAccount.Fields.GUID, True) & " = " & _
-                                        BillAcctSubAssoc.Fn(BillingAccountSubscriberAssoc.Fields.AcctGUID, True))
+        DAOCommandBuilder.AddRawSQLText(BillAcct.Fn(Common.Schema.BillingAccount.Fields.GUID, True) & " = " & _
+                                        BillAcctSubAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID, True))
 
         DAOCommandBuilder.AddRawSQLText(" WHERE ")
-        DAOCommandBuilder.AddSQLExpression(BillAcctSubAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID, True), _
+        DAOCommandBuilder.AddSQLExpression(BillAcctSubAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID, True), _
                                            " = ", _
-                                           BillAcctSubAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubGUID), _
+                                           BillAcctSubAssoc.Fn(Common.Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), _
                                            subscriberGuid, _
                                            DbType.Guid, _
                                            True)
@@ -952,17 +952,17 @@ Public Class Subscribers : Inherits DAOBase
         DAOCommandBuilder.AddRawSQLText(" AND ")
         ' Billed dates are matched for equality, so the stored values must equal the given
         ' dates exactly, including any time part.
-        DAOCommandBuilder.AddSQLExpression(BillHistory.Fn(BilledHistory.Fields.BilledFromDate, True), _
+        DAOCommandBuilder.AddSQLExpression(BillHistory.Fn(BilledHistory.Fields.Bill_From_Date, True), _
                                           " = CONVERT(DATETIME,", _
-                                          BillHistory.Fn(BilledHistory.Fields.BilledFromDate), _
+                                          BillHistory.Fn(BilledHistory.Fields.Bill_From_Date), _
                                           billFromDate, _
                                           DbType.DateTime, _
                                           True)
         DAOCommandBuilder.AddRawSQLText(" , 103) ")
         DAOCommandBuilder.AddRawSQLText(" AND ")
-        DAOCommandBuilder.AddSQLExpression(BillHistory.Fn(BilledHistory.Fields.BilledToDate, True), _
+        DAOCommandBuilder.AddSQLExpression(BillHistory.Fn(BilledHistory.Fields.Bill_To_Date, True), _
                                            " = CONVERT(DATETIME,", _
-                                           BillHistory.Fn(BilledHistory.Fields.BilledToDate), _
+                                           BillHistory.Fn(BilledHistory.Fields.Bill_To_Date), _
                                            billToDate, _
                                            DbType.DateTime, _
                                            True)
@@ -987,11 +987,11 @@ Public Class Subscribers : Inherits DAOBase
         ' Parsed with the current culture, as in Do_GetSubscriberAccountInfo.
         Dim billFromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString)
         Dim billToDate As DateTime = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString)
-        Dim schema = New PortalTCOTotalChargeDetail
+        Dim schema = New Common.Schema.View.PortalTCOTotalChargeDetail
         Dim searchGroup = New Group(SearchOperator.AND)
-        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(PortalTCOTotalChargeDetail.Fields.SubscriberGUID), "=", subGuid, DbType.Guid))
-        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(PortalTCOTotalChargeDetail.Fields.BilledFromDate), "=", billFromDate, DbType.DateTime))
-        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(PortalTCOTotalChargeDetail.Fields.BilledToDate), "=", billToDate, DbType.DateTime))
+        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Common.Schema.View.PortalTCOTotalChargeDetail.Fields.SubscriberGUID), "=", subGuid, DbType.Guid))
+        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Common.Schema.View.PortalTCOTotalChargeDetail.Fields.Bill_From_Date), "=", billFromDate, DbType.DateTime))
+        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Common.Schema.View.PortalTCOTotalChargeDetail.Fields.Bill_To_Date), "=", billToDate, DbType.DateTime))
         ' An empty order-by string is passed.
         DoList(p_modelState, searchGroup, "PortalTCOTotalChargeDetail.List", String.Empty)
     End Sub
@@ -1014,19 +1014,19 @@ Public Class Subscribers : Inherits DAOBase
         DAOCommandBuilder.AddRawSQLText("SELECT * FROM ")
         DAOCommandBuilder.AddRawSQLText(SUBMain.TableName)
         DAOCommandBuilder.AddRawSQLText(" WHERE ")
-        DAOCommandBuilder.AddSQLExpression(SUBMain.Fn(SubscriberMain.Fields.GUID), "=", subGuid)
+        DAOCommandBuilder.AddSQLExpression(SUBMain.Fn(SubscriberMain.Fields.GUID), "=", subGuid, DbType.Guid)
         Dim command As System.Data.Common.DbCommand = DAOCommandBuilder.BuildDbCommand
         Dim tblSubscriberMain As DataTable = dao.FillDataTable(command, SUBMain.TableName)
         ' Exactly one row is required; zero or several leaves TCOGUID as Guid.Empty.
         If tblSubscriberMain.Rows.Count = 1 Then
             Dim row As DataRow = tblSubscriberMain.Rows(0)
-            Dim orgGuid = GuidHelper.ObjectToGuid(row(SUBMain.FN(SubscriberMain.Fields.SUB_Organization_GUID)))
+            Dim orgGuid = GuidHelper.ObjectToGuid(row(SUBMain.FN(SubscriberMain.Fields.OrganizationGUID)))
             If orgGuid <> Guid.Empty Then
                 tcoGuid = _
                     GuidHelper.ObjectToGuid( _
                         ExecuteScalarByRecord(dao, _
                                               "OrgTCOAssoc", _
-                                              OrgTCOAssoc.Fields.TCOGUID.ToString, _
+                                              Common.Schema.OrgTCOAssoc.Fields.TCOGUID.ToString, _
                                               orgGuid, "GUID") _
                                             )
             End If
@@ -1044,13 +1044,13 @@ Public Class Subscribers : Inherits DAOBase
         Dim siteGuid As Guid
         siteGuid = GuidHelper.ObjectToGuid( _
             ExecuteScalarByRecord(dao, "SubscriberMain", _
-                                  SubscriberMain.Fields.SUB_Site_GUID.ToString, subGuid, _
+                                  SubscriberMain.Fields.SiteGUID.ToString, subGuid, _
                                   "GUID") _
                 )
         Dim rmGuid As Guid
         rmGuid = GuidHelper.ObjectToGuid( _
                     ExecuteScalarByRecord(dao, "Site", _
-                                          Site.Fields.SiteResourceManager.ToString, siteGuid, _
+                                          Common.Schema.Site.Fields.ResourceManagerGUID.ToString, siteGuid, _
                                           "GUID") _
                                          )
 
@@ -1067,9 +1067,9 @@ Public Class Subscribers : Inherits DAOBase
         Dim filterFieldName As String
         filterFieldName = SubscriberBillingAccountView.Fields.Account_Type.ToString()
 
-        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", BillingAccount.Account_Type.Subscriber, DbType.Byte))
+        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Subscriber, DbType.Byte))
 
-        Me.DoList(p_modelState, grpFilter, "Subscribers.List")
+        Me.DoList(p_modelState, grpFilter, "Subscribers.List", Nothing)
     End Sub
 
     ''' <summary>
@@ -1082,9 +1082,9 @@ Public Class Subscribers : Inherits DAOBase
         Dim grpFilter As New Group(SearchOperator.AND)
         Dim filterFieldName As String = SubscriberBillingAccountView.Fields.Account_Type.ToString()
 
-        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", BillingAccount.Account_Type.Manager, DbType.Byte))
+        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Manager, DbType.Byte))
 
-        Me.DoList(p_modelState, grpFilter, "Subscribers.List")
+        Me.DoList(p_modelState, grpFilter, "Subscribers.List", Nothing)
     End Sub
 
     Private Sub ListUnofficialDetail(ByVal p_modelState As ModelState)
@@ -1096,9 +1096,9 @@ Public Class Subscribers : Inherits DAOBase
         ' Manager account type.
         Dim filterFieldName As String = SubscriberUnofficialDetail.Fields.Account_TypeSTR.ToString()
 
-        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", BillingAccount.Account_Type.Manager, DbType.Byte))
+        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Manager, DbType.Byte))
 
-        Me.DoList(p_modelState, grpFilter, "Subscribers.List.ListUnofficialDetail")
+        Me.DoList(p_modelState, grpFilter, "Subscribers.List.ListUnofficialDetail", Nothing)
     End Sub
 
     Private Sub ListAccountCurrent(ByVal p_modelState As ModelState)
@@ -1110,11 +1110,11 @@ Public Class Subscribers : Inherits DAOBase
     End Sub
 
     Private Sub ListNotes(ByVal p_modelState As ModelState)
-        DoList(p_modelState, New SubscriberNotesView.DisplayList, True)
+        DoList(p_modelState, New Common.Display.Keys.SubscriberNotesView.DisplayList, True)
     End Sub
 
     Private Sub DoSpAccessRequest(ByVal p_modelState As ModelState)
-        DoList(p_modelState, New SpAccessRequest.DisplayList, True)
+        DoList(p_modelState, New Common.Display.Keys.SpAccessRequest.DisplayList, True)
     End Sub
 
     ''' <summary>

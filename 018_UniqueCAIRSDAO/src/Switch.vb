@@ -71,7 +71,7 @@ Public Class Switch
         ' When a "GUID" is given, only that switch is listed. Otherwise all switches are
         ' listed, ordered by name.
         If p_modelState.HashTable.ContainsKey("GUID") Then
-            Dim itm As New Utilities.Search.Item(sch.Fn(Schema.Switch.Fields.SwitchGuid), "=", p_modelState.HashTable.Item("GUID"), DbType.Guid)
+            Dim itm As New Utilities.Search.Item(sch.Fn(Schema.Switch.Fields.GUID), "=", p_modelState.HashTable.Item("GUID"), DbType.Guid)
             switchDT = MyBase.DoSelectWithoutDisplay(sch.TableName, itm)
         Else
             switchDT = MyBase.DoSelectWithoutDisplay(sch.TableName, , " ORDER BY " + sch.Fn(Schema.Switch.Fields.Switch_Name), , )
@@ -83,8 +83,8 @@ Public Class Switch
         ' Users limited by site only see switches linked to one of their sites.
         If m_UserPrivs.IsLimitedBySite Then
             Dim siteIDList As New List(Of Guid)
-            Dim SiteColIndex As Int32 = SwitchSiteTable.Columns(extraSch.Fn(Schema.SwitchSiteAssociation.Fields.Site_Guid)).Ordinal
-            Dim SwitchColIndex As Int32 = SwitchSiteTable.Columns(extraSch.Fn(Schema.SwitchSiteAssociation.Fields.Switch_Guid)).Ordinal
+            Dim SiteColIndex As Int32 = SwitchSiteTable.Columns(extraSch.Fn(Schema.SwitchSiteAssociation.Fields.SiteGUID)).Ordinal
+            Dim SwitchColIndex As Int32 = SwitchSiteTable.Columns(extraSch.Fn(Schema.SwitchSiteAssociation.Fields.SwitchGUID)).Ordinal
             Dim siteGuid As Guid
             Dim SwitchGuid As Guid
 
@@ -104,7 +104,7 @@ Public Class Switch
 
             ' SiteColIndex is reused here for the switch GUID column of switchDT, not for a
             ' site column.
-            SiteColIndex = switchDT.Columns(sch.Fn(Schema.Switch.Fields.SwitchGuid)).Ordinal
+            SiteColIndex = switchDT.Columns(sch.Fn(Schema.Switch.Fields.GUID)).Ordinal
             For Each row As DataRow In switchDT.Rows
                 SwitchGuid = row.Item(SiteColIndex)
                 ' Switches with no association to an allowed site are dropped. So are switches
@@ -118,7 +118,7 @@ Public Class Switch
             switchDT.AcceptChanges()
         End If
 
-        Dim switchGuidColIndex As Int32 = switchDT.Columns(sch.Fn(Schema.Switch.Fields.SwitchGuid)).Ordinal
+        Dim switchGuidColIndex As Int32 = switchDT.Columns(sch.Fn(Schema.Switch.Fields.GUID)).Ordinal
         Dim switchNameColIndex As Int32 = switchDT.Columns(sch.Fn(Schema.Switch.Fields.Switch_Name)).Ordinal
         Dim switchDict As New Dictionary(Of Guid, String)
         For Each row As DataRow In switchDT.Rows
@@ -129,7 +129,7 @@ Public Class Switch
             switchDict.Add(switchGuid, switchName)
         Next
         Dim returnSch As New Schema.SwitchRefreshDerived
-        Dim returnDT As DataTable = Utility.GetDataTableFromSchema(returnSch)
+        Dim returnDT As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(returnSch)
         ColumnVisible(returnDT.Columns(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchGuid))) = True
 
 
@@ -150,7 +150,7 @@ Public Class Switch
                 Dim outputRow As DataRow = returnDT.NewRow
                 Dim switchName As String = switchDict.Item(refreshGuid)
                 outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchGuid)) = refreshGuid
-                outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchName)) = switchName
+                outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.Switch_Name)) = switchName
 
                 outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.DateFinished)) = row.Item(refreshSch.Fn(Schema.SwitchRefresh.Fields.DateFinished))
                 outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.DateScheduled)) = row.Item(refreshSch.Fn(Schema.SwitchRefresh.Fields.DateScheduled))
@@ -170,7 +170,7 @@ Public Class Switch
 
                     ' This runs one request query and two scalar lookups for each queued
                     ' refresh row, so cost grows with the number of queued rows.
-                    Dim itm As New Utilities.Search.Item(reqsch.Fn(Schema.SwitchRequest.Fields.SwitchRequestGuid), "=", reqGuid, DbType.Guid)
+                    Dim itm As New Utilities.Search.Item(reqsch.Fn(Schema.SwitchRequest.Fields.GUID), "=", reqGuid, DbType.Guid)
                     Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(reqsch.TableName, itm)
                     If Utilities.ADOMod.IsDataTableWithRows(dt) Then
                         Dim reqRow As DataRow = dt.Rows(0)
@@ -202,7 +202,7 @@ Public Class Switch
             If Not refreshDict.ContainsKey(kvp.Key) Then
                 Dim outputRow As DataRow = returnDT.NewRow
                 outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchGuid)) = kvp.Key
-                outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchName)) = kvp.Value
+                outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.Switch_Name)) = kvp.Value
                 returnDT.Rows.Add(outputRow)
             End If
         Next
@@ -246,7 +246,7 @@ Public Class Switch
         ' leave it in HashTable("DataSet") with at least one row.
         MyBase.DoInsert(p_modelState)
         Dim returnDS As DataSet = p_modelState.HashTable("DataSet")
-        CheckForGlobals(returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.SwitchGuid.ToString), returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.Switch_Type.ToString))
+        CheckForGlobals(returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.GUID.ToString), returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.Switch_Type.ToString))
     End Sub
 
     Protected Overrides Sub DoSelect(ByVal p_modelState As Utilities.ModelState)
@@ -254,7 +254,7 @@ Public Class Switch
         ' this switch. Row 0 of table 0 must exist, or this throws.
         MyBase.DoSelect(p_modelState)
         Dim returnDS As DataSet = p_modelState.HashTable("DataSet")
-        CheckForGlobals(returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.SwitchGuid.ToString), returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.Switch_Type.ToString))
+        CheckForGlobals(returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.GUID.ToString), returnDS.Tables(0).Rows(0).Item(Schema.Switch.Fields.Switch_Type.ToString))
     End Sub
 
     Protected Overrides Sub DoDelete(ByVal p_ModelState As Utilities.ModelState)
@@ -288,17 +288,17 @@ Public Class Switch
         ' if the listed settings hold the same definition twice.
         sgsDS.Tables(0).PrimaryKey = New DataColumn() _
             {sgsDS.Tables(0).Columns(Schema.SwitchGlobalSetting.Fields.SwitchSettingDefinitionGuid.ToString)}
-        Dim ssdDS As DataSet = ListDefinitionsByType(Schema.SwitchSettingDefinition.SettingType.Global, switchType)
+        Dim ssdDS As DataSet = ListDefinitionsByType(DTO.Table.SwitchSettingDefinition.SettingType.Global, switchType)
         For Each ssddr As DataRow In ssdDS.Tables(0).Rows
             If sgsDS.Tables(0).Rows.Find(CType(ssddr.Item(Schema.SwitchSettingDefinition.Fields.SwitchSettingDefinitionGuid.ToString), Guid)) Is Nothing Then
                 Dim newRow As DataRow = sgsDS.Tables(0).NewRow
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.SwitchSettingDefinitionGuid.ToString) = _
                             ssddr.Item(Schema.SwitchSettingDefinition.Fields.SwitchSettingDefinitionGuid.ToString)
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.SwitchGuid.ToString) = switchGuid
-                newRow.Item(Schema.SwitchGlobalSetting.Fields.Switch_Setting_Type.ToString) = Schema.SwitchSettingDefinition.SettingType.Global
+                newRow.Item(Schema.SwitchGlobalSetting.Fields.Setting_Type.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global
                 newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSoftwareName.ToString) = ""
                 newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSoftwareVersion.ToString) = ""
-                newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSettingType.ToString) = Schema.SwitchSettingDefinition.SettingType.Global
+                newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSettingType.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global
 
                 'Take the default initial value from the setting definition's description
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.Value.ToString) = GetDefaultInitialValue(ssddr.Item(Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
@@ -342,7 +342,7 @@ Public Class Switch
 
     End Function
 
-    Private Function ListDefinitionsByType(ByVal settingType As Schema.SwitchSettingDefinition.SettingType, ByVal switchType As Int32) As DataSet
+    Private Function ListDefinitionsByType(ByVal settingType As DTO.Table.SwitchSettingDefinition.SettingType, ByVal switchType As Int32) As DataSet
         Dim ModelState As New Utilities.ModelState("SwitchSettingDefinition.LIST.LISTDEFINITIONSBYTYPE")
         ModelState.HashTable.Add("SwitchSettingType", settingType)
         ModelState.HashTable.Add("SwitchType", switchType)
@@ -368,11 +368,11 @@ Public Class Switch
 
         Dim builderX As New DAOHelper.DAOCommandBuilder(daoHelper)
         ''Write the select list
-        builderX.AddRawSQLText("SELECT " & switchSchema.Fn(Schema.Switch.Fields.SwitchGuid, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Name, True) & "," & SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.SoftwareName, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Type, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Discription, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Software_Load_Guid, True) & "," & switchSchema.Fn(Schema.Switch.Fields.User_Name, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Password, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SwitchLoginPrompt, True))
+        builderX.AddRawSQLText("SELECT " & switchSchema.Fn(Schema.Switch.Fields.GUID, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Name, True) & "," & SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.SoftwareName, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Type, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Description, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SoftwareLoadGUID, True) & "," & switchSchema.Fn(Schema.Switch.Fields.User_Name, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Password, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SwitchLoginPrompt, True))
         builderX.AddRawSQLText(" FROM " & switchSchema.TableName & "  JOIN ")
         ' This is an inner join, so switches whose software load GUID matches no
         ' SwitchSoftwareLoad row are left out.
-        builderX.AddRawSQLText(SwitchSoftwareLoadSchema.TableName & " ON " & switchSchema.SQLJoin(Schema.Switch.Fields.Switch_Software_Load_Guid, "=", SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.SwitchSoftwareLoadGuid, True)))
+        builderX.AddRawSQLText(SwitchSoftwareLoadSchema.TableName & " ON " & switchSchema.SQLJoin(Schema.Switch.Fields.SoftwareLoadGUID, "=", SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.SwitchSoftwareLoadGuid, True)))
 
 
         Return builderX.BuildDbCommand
@@ -409,17 +409,17 @@ Public Class Switch
         '------------------------------------------
         '   SELECT COMMAND
         '------------------------------------------
-        builder.AddRawSQLText("SELECT " & switchSchema.TableName & "." & switchSchema.Fn(Schema.Switch.Fields.SwitchGuid) & ", ")
+        builder.AddRawSQLText("SELECT " & switchSchema.TableName & "." & switchSchema.Fn(Schema.Switch.Fields.GUID) & ", ")
         builder.AddRawSQLText(switchSchema.TableName & "." & switchSchema.Fn(Schema.Switch.Fields.Switch_Name))
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(switchSchema.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddRawSQLText(switchSchema.TableName & "." & switchSchema.Fn(Schema.Switch.Fields.SwitchGuid) & " IN ( ")
-        builder.AddRawSQLText("SELECT " & numPlanAssocSchema.TableName & "." & numPlanAssocSchema.Fn(Schema.NumberPlanSwitchAssociation.Fields.Switch_Guid))
+        builder.AddRawSQLText(switchSchema.TableName & "." & switchSchema.Fn(Schema.Switch.Fields.GUID) & " IN ( ")
+        builder.AddRawSQLText("SELECT " & numPlanAssocSchema.TableName & "." & numPlanAssocSchema.Fn(Schema.NumberPlanSwitchAssociation.Fields.SwitchGUID))
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(numPlanAssocSchema.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddRawSQLText(numPlanAssocSchema.TableName & "." & numPlanAssocSchema.Fn(Schema.NumberPlanSwitchAssociation.Fields.Number_Plan_Guid).ToString & " = ")
+        builder.AddRawSQLText(numPlanAssocSchema.TableName & "." & numPlanAssocSchema.Fn(Schema.NumberPlanSwitchAssociation.Fields.NumberPlanGUID).ToString & " = ")
         builder.AddSQLParameter("DialPlanGuid", dialPlanGuid, DbType.Guid)
         builder.AddRawSQLText(" ) ")
         adapter.SelectCommand = builder.BuildDbCommand
@@ -526,8 +526,8 @@ Public Class Switch
         Dim sch As New Schema.Switch
         Dim builder As New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("SELECT " & sch.Fn(Schema.Switch.Fields.Switch_Type) & " FROM " & sch.TableName)
-        builder.AddRawSQLText(" WHERE " & sch.Fn(Schema.Switch.Fields.SwitchGuid) & " = ")
-        builder.AddSQLParameter(sch.Fn(Schema.Switch.Fields.SwitchGuid), switchGuid, DbType.Guid)
+        builder.AddRawSQLText(" WHERE " & sch.Fn(Schema.Switch.Fields.GUID) & " = ")
+        builder.AddSQLParameter(sch.Fn(Schema.Switch.Fields.GUID), switchGuid, DbType.Guid)
         Return builder.BuildDbCommand
     End Function
 
@@ -555,8 +555,8 @@ Public Class Switch
         Dim switchSchema As New Schema.Switch
         Dim builder As New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("select " & switchSchema.TableName & ".* from " & switchSchema.TableName & " inner join ")
-        builder.AddRawSQLText(switchAssoc.TableName & " on " & switchAssoc.Fn(Schema.SwitchSiteAssociation.Fields.Switch_Guid, True))
-        builder.AddRawSQLText(" = " & switchSchema.Fn(Schema.Switch.Fields.SwitchGuid, True))
+        builder.AddRawSQLText(switchAssoc.TableName & " on " & switchAssoc.Fn(Schema.SwitchSiteAssociation.Fields.SwitchGUID, True))
+        builder.AddRawSQLText(" = " & switchSchema.Fn(Schema.Switch.Fields.GUID, True))
         ' CType of a missing (Nothing) site value yields Guid.Empty, so no site filter is
         ' added. A switchType of -1 means no type filter.
         If CType(siteGuid, Guid) <> Nothing OrElse switchType <> -1 Then
@@ -567,8 +567,8 @@ Public Class Switch
         Dim addedAnd As Boolean
         If CType(siteGuid, Guid) <> Nothing Then
             addedAnd = True
-            builder.AddRawSQLText(switchAssoc.Fn(Schema.SwitchSiteAssociation.Fields.Site_Guid, True) & " = ")
-            builder.AddSQLParameter(switchAssoc.Fn(Schema.SwitchSiteAssociation.Fields.Site_Guid), siteGuid, DbType.Guid)
+            builder.AddRawSQLText(switchAssoc.Fn(Schema.SwitchSiteAssociation.Fields.SiteGUID, True) & " = ")
+            builder.AddSQLParameter(switchAssoc.Fn(Schema.SwitchSiteAssociation.Fields.SiteGUID), siteGuid, DbType.Guid)
         End If
 
         If switchType <> -1 Then
@@ -599,8 +599,8 @@ Public Class Switch
         Dim switchSch As New Schema.Switch
         Dim builder As New DAOHelper.DAOCommandBuilder(dao)
         builder.AddRawSQLText("SELECT * FROM " & assoc.TableName & " WHERE ")
-        builder.AddRawSQLText(assoc.Fn(Schema.SwitchSiteAssociation.Fields.Switch_Guid) & " = ")
-        builder.AddSQLParameter(assoc.Fn(Schema.SwitchSiteAssociation.Fields.Switch_Guid) & "", switchGuid, System.Data.DbType.Guid)
+        builder.AddRawSQLText(assoc.Fn(Schema.SwitchSiteAssociation.Fields.SwitchGUID) & " = ")
+        builder.AddSQLParameter(assoc.Fn(Schema.SwitchSiteAssociation.Fields.SwitchGUID) & "", switchGuid, System.Data.DbType.Guid)
 
         Return builder.BuildDbCommand
     End Function
@@ -632,7 +632,7 @@ Public Class Switch
                 ' The index suffix keeps each site parameter name unique within the one
                 ' command.
                 builder.AddSQLParameter((Schema.View.ViewSiteAssociation.AdditionalFields.SiteGuid).ToString() & i.ToString,
-                            siteTable.Rows(i).Item((Schema.Site.Fields.SiteGuid.ToString)), DbType.Guid)
+                            siteTable.Rows(i).Item((Schema.Site.Fields.GUID.ToString)), DbType.Guid)
                 If i <> siteTable.Rows.Count - 1 _
                             Then builder.AddRawSQLText(" OR ")
             Next

@@ -140,13 +140,13 @@ Public Class SwitchAction
         search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Switch_GUID), "=", switchGuid, DbType.Guid))
         If getBaseActions Then
             ' only add a new action IF we are using the Base data
-            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), "=", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.AddNewAction, DbType.Int32))
+            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), "=", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.Install, DbType.Int32))
             search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.SetCategory), " IS ", DBNull.Value, DbType.Int32))
         Else
             ' Set_Type is converted with CByte, so a value outside the byte range throws.
             setCategory = CType(CByte(p_modelState.HashTable("Set_Type")), Schema.SetType.CategoryType)
             ' should only select an action that is from a script that is for a Set type of Category it is designated to 
-            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), "<>", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.AddNewAction, DbType.Int32))
+            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), "<>", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.Install, DbType.Int32))
             search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.SetCategory), "=", setCategory, DbType.Int32))
         End If
         ' Missing source actions must be inserted before DoList_WithSearch runs, because those

@@ -17,8 +17,8 @@ Public Class SwitchClassOfRestriction : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchClassOfRestriction, "Switch Class of Restriction")
-        result.PrimarySortField = Common.Schema.SwitchClassOfRestriction.Fields.Number.ToString
-        result.ParentGuidFieldName = Common.Schema.SwitchClassOfRestriction.Fields.Switch_GUID.ToString
+        result.PrimarySortField = Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString
+        result.ParentGuidFieldName = Common.Schema.SwitchClassOfRestriction.Fields.SwitchGUID.ToString
         result.SourceSchema = New Common.Schema.SwitchClassOfRestriction
         With result.Displays
             .InsertUpdate = "SwitchClassOfRestriction.InsertUpdate"

@@ -53,10 +53,10 @@ Public Class SwitchConnection
   Private Shared Function Settings() As DAOBaseHelper
     Dim m_settings As New DAOBaseHelper("Switch Connection", DAOBaseHelper.Options.None)
     With m_settings
-      .PrimarySortField = Unique.CAIRS.Common.Schema.SwitchConnection.Fields.SwitchA.ToString
+      .PrimarySortField = Unique.CAIRS.Common.Schema.SwitchConnection.Fields.SwitchGUID.ToString
       ' Records hang off the A-side switch and sort by SwitchA. Action keys are set one by one
       ' because no Actions object is passed to the helper.
-      .ParentGuidFieldName = Unique.CAIRS.Common.Schema.SwitchConnection.Fields.SwitchAGUID.ToString
+      .ParentGuidFieldName = Unique.CAIRS.Common.Schema.SwitchConnection.Fields.SwitchGUID.ToString
       .SourceSchema = New Unique.CAIRS.Common.Schema.SwitchConnection
       .Actions.SelectKey = "SwitchConnection.SELECT"
       .Actions.InsertBeginKey = "SwitchConnection.INSERT.BEGIN"
@@ -177,21 +177,21 @@ Public Class SwitchFeatureCode
     ' key is missing.
     g = CType(modState.HashTable.Item("SearchGroup"), Search.Group)
 
-    ds = MyBase.DoList_WithSearch(modState, g, Nothing)
+    ds = MyBase.DoList_WithSearch(modState, g)
     modState.HashTable.Add("DataSet", ds)
   End Sub
 
   Private Sub Do_GetDataForExport(ByVal modState As ModelState)
     Dim dt As DataTable = CType(modState.HashTable.Item("DataTable"), DataTable)
-    Dim g As New Search.Group(Search.SearchOperator.OR_)
+    Dim g As New Search.Group(Search.SearchOperator.[OR])
 
     For Each dr As DataRow In dt.Rows
       ' One OR term per exported association row: the feature code Guid must equal that row's
       ' SwitchFeatureCodeGUID.
-      g.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Guid.ToString, "=", dr.Item(Unique.CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchFeatureCodeGUID.ToString), DbType.Guid))
+      g.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Guid.ToString, "=", dr.Item(Unique.CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString), DbType.Guid))
     Next
 
-    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, g, Nothing)
+    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, g)
     modState.HashTable.Add("DataSet", ds)
   End Sub
 
@@ -422,7 +422,7 @@ Public Class SwitchFeatureCodeCustomField
 
   Private Sub Do_GetDataForExport(ByVal modState As ModelState)
     Dim dt As DataTable = CType(modState.HashTable.Item("DataTable"), DataTable)
-    Dim g As New Search.Group(Search.SearchOperator.OR_)
+    Dim g As New Search.Group(Search.SearchOperator.[OR])
 
     For Each dr As DataRow In dt.Rows
       ' Continues the export chain: each input feature code row's Guid selects the custom fields
@@ -430,7 +430,7 @@ Public Class SwitchFeatureCodeCustomField
       g.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchFeatureCodeCustomField.Fields.CodeGUID.ToString, "=", dr.Item(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Guid.ToString), DbType.Guid))
     Next
 
-    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, g, Nothing)
+    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, g)
     modState.HashTable.Add("DataSet", ds)
   End Sub
 
@@ -528,7 +528,7 @@ Public Class SwitchFeatureCodeCustomFldList
       newDataSet.Relations.Add("FieldToList", codeFldTable.Columns.Item(Schema.SwitchFeatureCodeCustomField.Fields.Guid.ToString), codeFldListTable.Columns.Item(Schema.SwitchFeatureCodeCustomFieldList.Fields.Guid.ToString))
       p_modelState.HashTable.Add("DataSet", newDataSet)
     Catch ex As Exception
-      EventLogWriter.WriteToEventLog(ex.Message, EventLogEntryType.Information)
+      Common.EventLogWriter.WriteToEventLog(ex.Message, EventLogEntryType.Information)
     End Try
   End Sub
   Private Function CodeFieldsCmd(ByVal dao As DAOHelper, ByVal codeGuid As Guid) As System.Data.Common.DbCommand
@@ -589,14 +589,14 @@ Public Class SwitchFeatureCodeCustomFldList
 
   Private Sub Do_GetDataForExport(ByVal modState As ModelState)
     Dim dt As DataTable = CType(modState.HashTable.Item("DataTable"), DataTable)
-    Dim g As New Search.Group(Search.SearchOperator.OR_)
+    Dim g As New Search.Group(Search.SearchOperator.[OR])
 
     For Each dr As DataRow In dt.Rows
       ' Each input custom field row's Guid is matched against this table's Guid column.
       g.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchFeatureCodeCustomFieldList.Fields.Guid.ToString, "=", dr.Item(Unique.CAIRS.Common.Schema.SwitchFeatureCodeCustomField.Fields.Guid.ToString), DbType.Guid))
     Next
 
-    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, g, Nothing)
+    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, g)
     modState.HashTable.Add("DataSet", ds)
   End Sub
 

@@ -58,22 +58,22 @@ Public Class SwitchCommonSetting
             Dim ds As DataSet = CType(p_modelState.HashTable.Item("DataSet"), DataSet)
             ' Rows.Find needs a primary key. Setting it throws if a definition GUID appears
             ' twice in the listed rows.
-            ds.Tables(0).PrimaryKey = New DataColumn() {ds.Tables(0).Columns.Item(Common.Schema.SwitchCommonSetting.Fields.SwitchSettingDefinitionGuid.ToString)}
+            ds.Tables(0).PrimaryKey = New DataColumn() {ds.Tables(0).Columns.Item(Common.Schema.SwitchCommonSetting.Fields.SettingGUID.ToString)}
 
-            Dim definitionsDS As DataSet = ListDefinitionsByType(Common.Schema.SwitchSettingDefinition.SettingType.COMMON)
+            Dim definitionsDS As DataSet = ListDefinitionsByType(DTO.Table.SwitchSettingDefinition.SettingType.COMMON)
 
             For Each definitionRow As DataRow In definitionsDS.Tables(0).Rows
                 Dim foundRow As DataRow = ds.Tables(0).Rows.Find(CType(definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString), Guid))
                 If foundRow Is Nothing Then
                     Dim newRow = ds.Tables(0).NewRow
-                    newRow.Item(Common.Schema.SwitchCommonSetting.Fields.SwitchSettingDefinitionGuid.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString)
-                    newRow.Item(Common.Schema.SwitchCommonSetting.Fields.Category.ToString) = Common.Schema.SwitchSettingDefinition.SettingType.COMMON
+                    newRow.Item(Common.Schema.SwitchCommonSetting.Fields.SettingGUID.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString)
+                    newRow.Item(Common.Schema.SwitchCommonSetting.Fields.Setting_Type.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.COMMON
                     newRow.Item(SwitchCommonSettingsDetailed.Fields.Name.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Name.ToString)
                     newRow.Item(SwitchCommonSettingsDetailed.Fields.ScreenID.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.ScreenID.ToString)
                     newRow.Item(SwitchCommonSettingsDetailed.Fields.Category.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString)
                     ' The default comes from the definition description. For example,
                     ' "Default:5!" gives "5".
-                    newRow.Item(Common.Schema.SwitchCommonSetting.Fields.InitialValue.ToString) = GetDefaultInitialValue(definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
+                    newRow.Item(Common.Schema.SwitchCommonSetting.Fields.Initial_Value.ToString) = GetDefaultInitialValue(definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
                     ds.Tables(0).Rows.Add(newRow)
                 End If
             Next
@@ -101,7 +101,7 @@ Public Class SwitchCommonSetting
     ''' No "SwitchType" entry is put in the request, so the definition filter reads it as 0.
     ''' Only definitions whose switch type is null or 0 are kept.
     ''' </summary>
-    Private Function ListDefinitionsByType(ByVal settingType As Common.Schema.SwitchSettingDefinition.SettingType) As DataSet
+    Private Function ListDefinitionsByType(ByVal settingType As DTO.Table.SwitchSettingDefinition.SettingType) As DataSet
 
         Dim modstate As New Utilities.ModelState("SwitchSettingDefinition.LIST.LISTDEFINITIONSBYTYPE")
         modstate.HashTable.Add("SwitchSettingType", settingType)

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CAIRS.Common.Actions
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.Utilities

@@ -24,7 +24,7 @@ Public Class SwitchFeature
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim baseHelper As New DAOBase.DAOBaseHelper(New Common.Actions.SwitchFeature, "SwitchFeature")
         baseHelper.SourceSchema = New Common.Schema.SwitchFeature
-        baseHelper.PrimarySortField = Common.Schema.SwitchFeature.Fields.Description.ToString
+        baseHelper.PrimarySortField = Common.Schema.SwitchFeature.Fields.Feature_Name.ToString
         baseHelper.Displays.InsertUpdate = "SwitchFeature.List"
         baseHelper.Displays.List = "SwitchFeature.List"
         Return baseHelper
@@ -65,7 +65,7 @@ Public Class SwitchFeature
         ' Get the table from the request.
         Dim dt As DataTable = CType(modState.HashTable("DataTable"), DataTable)
         Dim al As New ArrayList
-        Dim searchGroup As New Group(SearchOperator.Or_)
+        Dim searchGroup As New Group(SearchOperator.[OR])
 
         For Each dr As DataRow In dt.Rows
             If Not al.Contains(dr.Item(Common.Schema.SwitchFeatureCode.Fields.FeatureGUID.ToString)) Then

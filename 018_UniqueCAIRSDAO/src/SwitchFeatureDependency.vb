@@ -67,10 +67,10 @@ End Sub
     ''' </summary>
     Private Sub Do_GetDataForExport(ByVal p_modelState As ModelState)
         Dim dt As DataTable = CType(p_modelState.HashTable.Item("DataTable"), DataTable)
-        Dim searchGroup As New Group(SearchOperator.isOR)
+        Dim searchGroup As New Group(SearchOperator.[OR])
         Dim ds As DataSet
         For i As Integer = 0 To dt.Rows.Count - 1
-            searchGroup.AddItemToSearch(New Item(Schema.SwitchFeatureDependency.Fields.GUID.ToString(), "=", _
+            searchGroup.AddItemToSearch(New Item(Schema.SwitchFeatureDependency.Fields.CodeGuid.ToString(), "=", _
                                            dt.Rows(i).Item("GUID"), DbType.Guid))
         Next
         ds = MyBase.DoList_WithSearch(p_modelState, searchGroup)
@@ -92,7 +92,7 @@ Protected Overloads Overrides Sub DoList(ByVal p_modelState As ModelState)
 If p_modelState.HashTable.Contains("GUID") Then
             ' Filters on the GUID when the caller supplies one; otherwise every record is
             ' listed.
-            DoList(p_modelState, m_settings.Displays.List, Schema.SwitchFeatureDependency.Fields.GUID.ToString, Nothing)
+            DoList(p_modelState, m_settings.Displays.List, Schema.SwitchFeatureDependency.Fields.CodeGuid.ToString, Nothing)
 Else
 MyBase.DoList(p_modelState)
 End If

@@ -125,7 +125,7 @@ Public Class SwitchFeatureExport
 
 			' dependency
 			Dim schDep As New Common.Schema.SwitchFeatureDependency
-			Dim depSearchItem As New Search.Item(schDep.Fn(Common.Schema.SwitchFeatureDependency.Fields.SwitchFeatureCodeGUID), "=", featurecodeGUID, DbType.Guid)
+			Dim depSearchItem As New Search.Item(schDep.Fn(Common.Schema.SwitchFeatureDependency.Fields.CodeGuid), "=", featurecodeGUID, DbType.Guid)
 			Me.DoSelectWithoutDisplay(p_modelState, schDep.TableName, depSearchItem, True)
 
 			' SW load	
@@ -133,23 +133,23 @@ Public Class SwitchFeatureExport
 			' The software association is matched on its SectionGUID against the feature code
 			' GUID.
 			Me.DoSelectWithoutDisplay(p_modelState, schSwitchFeatureSoftwareAssociation.TableName, _
-				New Search.Item(schSwitchFeatureSoftwareAssociation.Fn(SwitchFeatureSoftwareAssociation.Fields.SectionGUID), "=", featurecodeGUID, DbType.Guid), True)
+				New Search.Item(schSwitchFeatureSoftwareAssociation.Fn(SwitchFeatureSoftwareAssociation.Fields.Code_GUID), "=", featurecodeGUID, DbType.Guid), True)
 
 			' Get the switchload, if any, linked to the software association
 			Dim dt As DataTable = dsThisFeature.Tables(schSwitchFeatureSoftwareAssociation.TableName)
 			If ADOMod.IsDataTableWithRows(dt) = True Then
 				' Only the first association row is followed to a software load.
 				Dim dr3 As DataRow = dt.Rows(0)
-				Dim switchSoftwareLoadGUID As Guid = GuidHelper.ObjectToGuid(dr3(schSwitchFeatureSoftwareAssociation.Fn(SwitchFeatureSoftwareAssociation.Fields.GUID)))
+				Dim switchSoftwareLoadGUID As Guid = GuidHelper.ObjectToGuid(dr3(schSwitchFeatureSoftwareAssociation.Fn(SwitchFeatureSoftwareAssociation.Fields.Software_Load_GUID)))
 
-				Dim schsoftwareload As New SwitchSoftwareLoad()
-				Dim sfSearchString_SWL As New Search.Item(schsoftwareload.Fn(SwitchSoftwareLoad.Fields.GUID), "=", switchSoftwareLoadGUID, DbType.Guid)
+				Dim schsoftwareload As New Common.Schema.SwitchSoftwareLoad()
+				Dim sfSearchString_SWL As New Search.Item(schsoftwareload.Fn(Common.Schema.SwitchSoftwareLoad.Fields.GUID), "=", switchSoftwareLoadGUID, DbType.Guid)
 				Me.DoSelectWithoutDisplay(p_modelState, schsoftwareload.TableName, sfSearchString_SWL, True)
 			End If
 
 			' feature code - custom field							
-			Dim schSwitchFeatureCustomField As New SwitchFeatureCodeCustomField
-			Dim cfSearchString As New Search.Item(schSwitchFeatureCustomField.Fn(SwitchFeatureCodeCustomField.Fields.SwitchFeatureCodeGUID), "=", featurecodeGUID, DbType.Guid)
+			Dim schSwitchFeatureCustomField As New Common.Schema.SwitchFeatureCodeCustomField
+			Dim cfSearchString As New Search.Item(schSwitchFeatureCustomField.Fn(Common.Schema.SwitchFeatureCodeCustomField.Fields.SwitchFeatureCodeGUID), "=", featurecodeGUID, DbType.Guid)
 
 			Me.DoSelectWithoutDisplay(p_modelState, schSwitchFeatureCustomField.TableName, cfSearchString, True)
 			' get the lists
@@ -175,10 +175,10 @@ Public Class SwitchFeatureExport
 		p_modelState.HashTable("DataSet") = dsTemp
 	End Sub
 
-	Private Sub DoFeatureExport_GetCustomFieldLists(ByVal p_schSwitchFeatureCustomField As SwitchFeatureCodeCustomField, ByVal p_schSwitchFeatureCustomFieldlist As SwitchFeatureCodeCustomFieldList, ByRef p_tempModelState As ModelState, ByVal p_MainGUID As Guid)
+	Private Sub DoFeatureExport_GetCustomFieldLists(ByVal p_schSwitchFeatureCustomField As Common.Schema.SwitchFeatureCodeCustomField, ByVal p_schSwitchFeatureCustomFieldlist As SwitchFeatureCodeCustomFieldList, ByRef p_tempModelState As ModelState, ByVal p_MainGUID As Guid)
 		Dim dtCF As DataTable = DirectCast(p_tempModelState.HashTable("DataSet"), DataSet).Tables(p_schSwitchFeatureCustomField.TableName)
 		Dim listGUIDColumnName As String = p_schSwitchFeatureCustomFieldlist.Fn(SwitchFeatureCodeCustomFieldList.Fields.GUID)
-		Dim customcodefieldGUIDColumnName As String = p_schSwitchFeatureCustomField.Fn(SwitchFeatureCodeCustomField.Fields.GUID)
+		Dim customcodefieldGUIDColumnName As String = p_schSwitchFeatureCustomField.Fn(Common.Schema.SwitchFeatureCodeCustomField.Fields.GUID)
 		Dim customcodefieldGUIDColumnOrdinal As Integer = dtCF.Columns(customcodefieldGUIDColumnName).Ordinal
 		'get the field    
 		Dim ds As DataSet = CType(p_tempModelState.HashTable("DataSet"), DataSet)

@@ -62,8 +62,8 @@ Select Case key
         Dim dtSwitchTypes As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(inMemorySwitchTypes, False, False)
         Dim ddHelper As New DropdownHelper
 
-        Dim displayField As String = inMemorySwitchTypes.Fn(Common.Schema.InMemory.SwitchTypes.Fields.DropDownText)
-        Dim valueField As String = inMemorySwitchTypes.Fn(Common.Schema.InMemory.SwitchTypes.Fields.DropDownValue)
+        Dim displayField As String = inMemorySwitchTypes.Fn(Common.Schema.InMemory.SwitchTypes.Fields.Switch_Type_Name)
+        Dim valueField As String = inMemorySwitchTypes.Fn(Common.Schema.InMemory.SwitchTypes.Fields.SwitchType)
         ddHelper.BuildEnumDropdown(dtSwitchTypes, valueField, displayField, GetType(DTO.Table.Switch.SwitchType))
         Common.Display.Properties.ColumnVisible(dtSwitchTypes.Columns(valueField), True) = False
 
@@ -177,7 +177,7 @@ Select Case key
         Dim _schema As New Schema.SwitchFeature
 
         Dim cmd As New DAOHelper.DAOCommandBuilder(do_Helper)
-        cmd.AddRawSQLText("SELECT " & _schema.Fn(Schema.SwitchFeature.Fields.Name))
+        cmd.AddRawSQLText("SELECT " & _schema.Fn(Schema.SwitchFeature.Fields.Feature_Name))
         cmd.AddRawSQLText(" FROM " & _schema.TableName)
         cmd.AddRawSQLText(" WHERE ")
 

@@ -56,7 +56,7 @@ Public Class SwitchFeatureSoftwareAssoc
         End If
 
         Dim mySearchGroup As New Group(SearchOperator.And)
-        mySearchGroup.AddItemToSearch(New Item(SwitchFeatureSoftwareAssociation.Fields.FeatureCode.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid, "", SimpleSqlFunctionType.None))
+        mySearchGroup.AddItemToSearch(New Item(SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid, "", SimpleSqlFunctionType.None))
         Dim myDS As DataSet = Me.DoList_WithSearch(p_modelState, mySearchGroup)
         p_modelState.HashTable.Add("DataSet", myDS)
 
@@ -70,7 +70,7 @@ Public Class SwitchFeatureSoftwareAssoc
 
         Dim fcGuid As Guid = CType(modState.HashTable("GUID"), Guid)
         Dim mySearchGroup As New Group(SearchOperator.And)
-        mySearchGroup.AddItemToSearch(New Item(SwitchFeatureSoftwareAssociation.Fields.FeatureCode.ToString, "=", fcGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
+        mySearchGroup.AddItemToSearch(New Item(SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString, "=", fcGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         Dim myDS As DataSet = Me.DoList_WithSearch(modState, mySearchGroup)
         modState.HashTable.Add("DataSet", myDS)
 

@@ -37,7 +37,7 @@ Public Class SwitchHuntGroup
 		' Upper bound is inclusive, so a switch with no groups gives -1 and the loop never runs.
 		Dim rCount As Integer = sHuntGroups.Rows.Count - 1
 		While iRow <= rCount
-			hashSHGbySwitch.Add(sHuntGroups.Rows(iRow)(SwitchHuntGroupHiPath.Fields.DisplayName.ToString), _
+			hashSHGbySwitch.Add(sHuntGroups.Rows(iRow)(SwitchHuntGroupHiPath.Fields.Hunt_Group_Name.ToString), _
 			sHuntGroups.Rows(iRow)("GUID"))
 			iRow += 1
 		End While
@@ -58,7 +58,7 @@ Public Class SwitchHuntGroup
 	Public Shared Function GetGroupName(ByVal switchHuntGroupGUID As Guid) As String
 		Dim d As New DAOHelper
 		Dim t As New DAOHelper.DAOCommandBuilder(d)
-		t.AddRawSQLText("SELECT " & SwitchHuntGroupHiPath.Fields.DisplayName.ToString & " FROM SwitchHuntGroupHiPath WHERE ")
+		t.AddRawSQLText("SELECT " & SwitchHuntGroupHiPath.Fields.Hunt_Group_Name.ToString & " FROM SwitchHuntGroupHiPath WHERE ")
 		t.AddSQLExpression(SwitchHuntGroupHiPath.Fields.GUID.ToString, "=", switchHuntGroupGUID, DbType.Guid)
 		Dim returnValue As Object
 		Using dbCmd As DbCommand = t.BuildDbCommand

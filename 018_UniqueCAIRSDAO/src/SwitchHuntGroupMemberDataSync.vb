@@ -19,8 +19,8 @@ Public Class SwitchHuntGroupMemberDataSync
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim DAO As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchHuntGroupMemberDataSync, "SwitchHuntGroupMemberDataSync")
-        DAO.ParentGuidFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
-        DAO.DeleteFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
+        DAO.ParentGuidFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
+        DAO.DeleteFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
         DAO.SourceSchema = New Unique.CAIRS.Common.Schema.SwitchHuntGroupMemberDataSyncHiPath
         DAO.Displays.InsertUpdate = "SwitchHuntGroupMemberDataSync.InsertUpdate"
         DAO.Displays.List = "SwitchHuntGroupMemberDataSync.List"
@@ -69,7 +69,7 @@ Public Class SwitchHuntGroupMemberDataSync
         Cmd.AddSQLExpression(SwitchHuntGroupHiPath.Fields.ARS_Code.ToString, "=", searchText, DbType.String)
         Dim dbCmd As System.Data.Common.DbCommand = Cmd.BuildDbCommand(True)
         Dim targetID As Object = DAO.DB.ExecuteScalar(dbCmd)
-        cmdBldr.AddSQLExpression(SwitchHuntGroupMemberHiPath.Fields.Parent_GUID.ToString, "=", targetID, DbType.Guid)
+        cmdBldr.AddSQLExpression(SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupGUID.ToString, "=", targetID, DbType.Guid)
     End Sub
 
 End Class

@@ -15,7 +15,7 @@ Public Class SwitchLineClassCode
         Dim mySettings As New DAOBaseHelper(New Actions.SwitchLineClassCode, "Switch Line Class Code")
         With mySettings
 
-            .PrimarySortField = Schema.SwitchLineClassCode.Fields.ShortName.ToString
+            .PrimarySortField = Schema.SwitchLineClassCode.Fields.Line_Class_Code.ToString
             .ParentGuidFieldName = Schema.SwitchLineClassCode.Fields.SwitchGUID.ToString
             .SourceSchema = New Schema.SwitchLineClassCode
 
@@ -47,8 +47,8 @@ Public Class SwitchLineClassCode
     Private Function GetSetTypeDropDownCommand(dao As DAOHelper, p_modelState As ModelState) As DbCommand
         Dim switchType As Integer = CInt(p_modelState.HashTable.Item("SwitchType"))
         Dim myCommand As New DAOHelper.DAOCommandBuilder(dao)
-        myCommand.AddRawSQLText("SELECT " & Schema.View.SetsBySwitch.Fields.SetGUID.ToString & " AS ValueKEY, ")
-        myCommand.AddRawSQLText(Schema.View.SetsBySwitch.Fields.SetName.ToString & " AS DataVALUE FROM SetsBySwitch WHERE " & Schema.View.SetsBySwitch.Fields.SwitchType.ToString & "=")
+        myCommand.AddRawSQLText("SELECT " & Schema.View.SetsBySwitch.Fields.GUID.ToString & " AS ValueKEY, ")
+        myCommand.AddRawSQLText(Schema.View.SetsBySwitch.Fields.Set_Type_Name.ToString & " AS DataVALUE FROM SetsBySwitch WHERE " & Schema.View.SetsBySwitch.Fields.SwitchType.ToString & "=")
         myCommand.AddSQLParameter(Schema.View.SetsBySwitch.Fields.SwitchType.ToString, switchType, DbType.Int32)
         Return myCommand.BuildDbCommand(True)
     End Function
@@ -97,7 +97,7 @@ Public Class SwitchLineClassCode
             Dim corGUID As Guid
             'First, lets find out if there is a local COR
             For Each corRow As DataRow In classofRestriction.Rows
-                corLevel = CStr(corRow.Item(Schema.SwitchClassOfRestriction.Fields.ClassOfRestrictionLevel.ToString))
+                corLevel = CStr(corRow.Item(Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString))
                 If corLevel = "Local" Then
                     'This is the COR, set the GUID and exit the loop
                     corGUID = CType(corRow.Item(Schema.SwitchClassOfRestriction.Fields.GUID.ToString), Guid)
@@ -112,7 +112,7 @@ Public Class SwitchLineClassCode
             Dim tblDirectoryLineProperties As DataTable
             For Each viewRow As DataRow In viewlineClassCodeFix.Rows
 
-                Dim dirlinepropsGuid As Guid = CType(viewRow.Item(Schema.View.LineClassCodeFix.Fields.DirectoryLinePropsGUID.ToString), Guid)
+                Dim dirlinepropsGuid As Guid = CType(viewRow.Item(Schema.View.LineClassCodeFix.Fields.GUID.ToString), Guid)
                 ' Rows(0) assumes the properties row still exists. If the query returns no
                 ' row, the loop throws and the remaining lines are not repaired.
                 tblDirectoryLineProperties = GetDirectoryLineProperties_GUID(dirlinepropsGuid)

@@ -303,7 +303,7 @@ Public Class SwitchReports
         sqlCommand.AddRawSQLText(" WHERE ")
         sqlCommand.AddSQLExpression(iSchemas.Fn(Schema.SwitchReports.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
         sqlCommand.AddRawSQLText(" AND ")
-        sqlCommand.AddSQLExpression(iSchemas.Fn(Schema.SwitchReports.Fields.ReportName), "=", reportName, DbType.String)
+        sqlCommand.AddSQLExpression(iSchemas.Fn(Schema.SwitchReports.Fields.Report_Name), "=", reportName, DbType.String)
         ds = DAO.DB.ExecuteDataSet(sqlCommand.BuildDbCommand)
 
         If ds.Tables.Count > 0 Then
@@ -311,7 +311,7 @@ Public Class SwitchReports
                 ' Both ReportBinary and ReportSize must be non-null, because DBNull fails
                 ' these casts.
                 reportTxt = DirectCast(ds.Tables(0).Rows(0).Item(iSchemas.Fn(Schema.SwitchReports.Fields.ReportBinary)), Byte())
-                reportSize = CInt(ds.Tables(0).Rows(0).Item(iSchemas.Fn(Schema.SwitchReports.Fields.ReportSize)))
+                reportSize = CInt(ds.Tables(0).Rows(0).Item(iSchemas.Fn(Schema.SwitchReports.Fields.Report_Data_Size)))
 
                 ' Only the first ReportSize bytes are read. For example, a 4096-byte blob with
                 ' ReportSize 1000 yields a 1000-byte stream, and a ReportSize larger than the
@@ -430,15 +430,15 @@ Public Class SwitchReports
 
         sqlCommand.AddRawSQLText("INSERT INTO " & lSchema.TableName)
         sqlCommand.AddRawSQLText("(" & lSchema.Fn(Schema.SwitchReports.Fields.ReportBinary) & ",")
-        sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.ReportSize) & ",")
-        sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.ReportName) & ",")
+        sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data_Size) & ",")
+        sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.Report_Name) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.SwitchGUID) & ")")
         sqlCommand.AddRawSQLText(" Values(")
         sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.ReportBinary), reportData, DbType.Binary)
         sqlCommand.AddRawSQLText(",")
-        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.ReportSize), reportSize, DbType.Int32)
+        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data_Size), reportSize, DbType.Int32)
         sqlCommand.AddRawSQLText(",")
-        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.ReportName), reportName, DbType.String)
+        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.Report_Name), reportName, DbType.String)
         sqlCommand.AddRawSQLText(",")
         sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.SwitchGUID), switchGuid, DbType.Guid)
         sqlCommand.AddRawSQLText(")")
@@ -458,7 +458,7 @@ Public Class SwitchReports
         sqlCommand.AddRawSQLText(" WHERE ")
         sqlCommand.AddSQLExpression(lSchema.Fn(Schema.SwitchReports.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
         sqlCommand.AddRawSQLText(" AND ")
-        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.SwitchReports.Fields.ReportName), "=", reportName, DbType.String)
+        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.SwitchReports.Fields.Report_Name), "=", reportName, DbType.String)
         lDAO.DB.ExecuteNonQuery(sqlCommand.BuildDbCommand)
 
     End Sub

@@ -67,14 +67,14 @@ Public Class ProcessScriptThread
                     m_failureMessage = "The script was cancelled before it had a chance to run."
                     continueWaiting = False
                     Exit While
-                Case Unique.DTO.Table.SwitchRequest.ProcessStatus.CompletedSuccessfully
+                Case Unique.DTO.Table.SwitchRequest.ProcessStatus.Completed
                     continueWaiting = False
                     Exit While
                 ' A user cancel ends the wait without setting a failure message.
-                Case Unique.DTO.Table.SwitchRequest.ProcessStatus.CanceledByUser
+                Case Unique.DTO.Table.SwitchRequest.ProcessStatus.Cancelled
                     continueWaiting = False
                     Exit While
-                Case Unique.DTO.Table.SwitchRequest.ProcessStatus.FailedToComplete
+                Case Unique.DTO.Table.SwitchRequest.ProcessStatus.Failed
                     continueWaiting = False
                     m_failureMessage = "The script failed with the following messages: " & GetScriptFailureMessage()
                     Exit While
@@ -104,12 +104,12 @@ Public Class ProcessScriptThread
         Dim sb As New System.Text.StringBuilder
         returnDataSet = switchReq.GetScriptErrorMessage(m_requestID)
         If (Utilities.ADOMod.IsDatasetWithRows(returnDataSet)) Then
-            sb.Append("Error Message: " & returnDataSet.Tables(0).Rows(0)(retVal.Fn(Unique.CAIRS.Common.Schema.SwitchRequestReturnValue.Fields.ErrorMsg)).ToString & vbCrLf)
-            sb.Append("Notification Message: " & returnDataSet.Tables(0).Rows(0)(retVal.Fn(Unique.CAIRS.Common.Schema.SwitchRequestReturnValue.Fields.NotificationMsg)).ToString & vbCrLf)
-            sb.Append("Warning Message: " & returnDataSet.Tables(0).Rows(0)(retVal.Fn(Unique.CAIRS.Common.Schema.SwitchRequestReturnValue.Fields.WarningMsg)).ToString & vbCrLf)
-            sb.Append("Comm Data: " & returnDataSet.Tables(0).Rows(0)(logSch.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.Comm_Data)).ToString & vbCrLf)
-            sb.Append("Event Data: " & returnDataSet.Tables(0).Rows(0)(logSch.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.Event_Data)).ToString & vbCrLf)
-            sb.Append("Trace Data: " & returnDataSet.Tables(0).Rows(0)(logSch.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.Trace_Data)).ToString & vbCrLf)
+            sb.Append("Error Message: " & returnDataSet.Tables(0).Rows(0)(retVal.Fn(Unique.CAIRS.Common.Schema.SwitchRequestReturnValue.Fields.ErrorMesssage)).ToString & vbCrLf)
+            sb.Append("Notification Message: " & returnDataSet.Tables(0).Rows(0)(retVal.Fn(Unique.CAIRS.Common.Schema.SwitchRequestReturnValue.Fields.NotificationMessage)).ToString & vbCrLf)
+            sb.Append("Warning Message: " & returnDataSet.Tables(0).Rows(0)(retVal.Fn(Unique.CAIRS.Common.Schema.SwitchRequestReturnValue.Fields.WarningMessage)).ToString & vbCrLf)
+            sb.Append("Comm Data: " & returnDataSet.Tables(0).Rows(0)(logSch.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.CommData)).ToString & vbCrLf)
+            sb.Append("Event Data: " & returnDataSet.Tables(0).Rows(0)(logSch.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.EventData)).ToString & vbCrLf)
+            sb.Append("Trace Data: " & returnDataSet.Tables(0).Rows(0)(logSch.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.TraceData)).ToString & vbCrLf)
         End If
         Return sb.ToString()
     End Function

@@ -31,7 +31,7 @@ Public Class SwitchRequest
     Dim Result As New DAOBaseHelper(New Actions.SwitchRequest, "SwitchRequest")
     Result.SourceSchema = New Schema.SwitchRequest
     Result.Actions.ListKey = "SwitchRequest.LIST"
-    Result.PrimarySortField = CType(Schema.SwitchRequest.Fields.requestTimestamp, Schema.SwitchRequest.Fields).ToString
+    Result.PrimarySortField = CType(Schema.SwitchRequest.Fields.RequestDate, Schema.SwitchRequest.Fields).ToString
     Result.Displays.InsertUpdate = "SwitchRequest.List"
     Result.Displays.List = "SwitchRequest.List"
 
@@ -102,19 +102,19 @@ Public Class SwitchRequest
     ' apply only to sync requests.
     If req.syncLogGuid <> Guid.Empty Then
       UploadSwitchReportToDatabase(response, req)
-      UpdateSyncLogStatus(req, DTO.Table.SwitchSyncLog.SwitchSyncStatus.REPORTSENT)
+      UpdateSyncLogStatus(req, DTO.Table.SwitchSyncLog.SwitchSyncStatus.ReadyToImportData)
     End If
   End Sub
 
   Private Shared Sub UpdateStatusesToInProcess(req As AsiWebRequest)
-    req.UpdateRequestStatus(DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_InProcess)
-    UpdateSyncLogStatus(req, DTO.Table.SwitchSyncLog.SwitchSyncStatus.InProcess)
+    req.UpdateRequestStatus(DTO.Table.SwitchRequest.ProcessStatus.InProcess)
+    UpdateSyncLogStatus(req, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_In_Process)
   End Sub
 
   Private Shared Sub UpdateSyncLogStatus(req As AsiWebRequest, syncLogStatus As DTO.Table.SwitchSyncLog.SwitchSyncStatus)
     If req.syncLogGuid <> Guid.Empty Then
       ' This does nothing for an empty sync-log GUID or when no matching log row is found.
-      Dim syncLog = CairsSqlServerDB.Record(Of SwitchSyncLog).FirstOrDefault("WHERE GUID = @0", req.syncLogGuid)
+      Dim syncLog = CairsSqlServerDB.Record(Of Unique.Lib.Model.Display.SwitchSyncLog).FirstOrDefault("WHERE GUID = @0", req.syncLogGuid)
       If syncLog IsNot Nothing Then
         syncLog.SyncStatus = CType(syncLogStatus, Integer?)
         syncLog.Update()
@@ -136,9 +136,9 @@ Public Class SwitchRequest
 
   Private Shared Function GetReportName(syncLogGuid As Guid) As String
     ' Table names are taken from the model type names, so each type name must match its table.
-    Dim syncProject = CairsSqlServerDB.Record(Of SwitchSyncProject).FirstOrDefault($"SELECT {GetType(SwitchSyncProject).Name}.* from {GetType(SwitchSyncProject).Name}
-              JOIN {GetType(SwitchSyncLog).Name} ON {GetType(SwitchSyncProject).Name}.GUID = {GetType(SwitchSyncLog).Name}.SyncProjectGUID
-              WHERE {GetType(SwitchSyncLog).Name}.GUID = @0", syncLogGuid)
+    Dim syncProject = CairsSqlServerDB.Record(Of Unique.Lib.Model.Display.SwitchSyncProject).FirstOrDefault($"SELECT {GetType(Unique.Lib.Model.Display.SwitchSyncProject).Name}.* from {GetType(Unique.Lib.Model.Display.SwitchSyncProject).Name}
+              JOIN {GetType(Unique.Lib.Model.Display.SwitchSyncLog).Name} ON {GetType(Unique.Lib.Model.Display.SwitchSyncProject).Name}.GUID = {GetType(Unique.Lib.Model.Display.SwitchSyncLog).Name}.SyncProjectGUID
+              WHERE {GetType(Unique.Lib.Model.Display.SwitchSyncLog).Name}.GUID = @0", syncLogGuid)
 
     ' When no sync project is joined to the log, the report name is empty.
     If syncProject Is Nothing Then
@@ -151,17 +151,17 @@ Public Class SwitchRequest
   Private Sub UpdateAllStatus(success As Boolean, reqId As Guid, req As AsiWebRequest)
     If req IsNot Nothing Then
       If Not success Then
-        req.UpdateRequestStatus(DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Failed)
-        UpdateSyncLogStatus(req, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Failed)
+        req.UpdateRequestStatus(DTO.Table.SwitchRequest.ProcessStatus.Failed)
+        UpdateSyncLogStatus(req, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_Failed)
       Else
-        req.UpdateRequestStatus(DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Completed)
+        req.UpdateRequestStatus(DTO.Table.SwitchRequest.ProcessStatus.Completed)
       End If
     End If
   End Sub
 
   Protected Overrides Sub DoList(p_modelState As ModelState)
 
-    Dim grp As New Group
+    Dim grp As New Unique.Utilities.Search.Group
     ' The list is filtered to requests of one switch, whose GUID is passed under the key "GUID".
     grp.AddItemToSearch(New Item(Schema.SwitchRequest.Fields.SwitchGUID.ToString, "=",
                                  p_modelState.HashTable("GUID"), DbType.Guid))
@@ -228,13 +228,13 @@ Public Class SwitchRequest
 
     Dim drNew As DataRow = SwitchRequestDS.Tables(0).NewRow
     newID = Guid.NewGuid
-    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.RequestGUID)) = newID
+    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.GUID)) = newID
     drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.SwitchGUID)) = modState.HashTable("SwitchGUID")
-    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.userId)) = m_UserPrivs.UserGUID
-    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.scriptId)) = modState.HashTable("ScriptGUID")
+    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.UserGUID)) = m_UserPrivs.UserGUID
+    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.ScriptGUID)) = modState.HashTable("ScriptGUID")
     ' The request starts as Pending. It stays Pending when no ScriptParameters are supplied,
     ' because the status update below runs only with parameters.
-    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.status)) = DTO.Table.SwitchRequest.ProcessStatus.Pending
+    drNew.Item(schma.Fn(Schema.SwitchRequest.Fields.status)) = DTO.Table.SwitchRequest.ProcessStatus.NotExecuted
     newindex = SwitchRequestDS.Tables(0).Rows.Count
     SwitchRequestDS.Tables(0).Rows.Add(drNew)
 
@@ -253,15 +253,15 @@ Public Class SwitchRequest
         If AddSwitchRequestParameters(newID, dbParamDS) Then
           dbcmdSelect.AddRawSQLText(" SET " _
                                     & schma.Fn(Schema.SwitchRequest.Fields.status) _
-                                    & " = " & CByte(DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Start))
+                                    & " = " & CByte(DTO.Table.SwitchRequest.ProcessStatus.NotExecuted))
         Else
           dbcmdSelect.AddRawSQLText(" SET " _
                                     & schma.Fn(Schema.SwitchRequest.Fields.status) _
-                                    & " = " & CByte(DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Failed))
+                                    & " = " & CByte(DTO.Table.SwitchRequest.ProcessStatus.Failed))
         End If
 
         dbcmdSelect.AddRawSQLText(" WHERE " _
-                                  & schma.Fn(Schema.SwitchRequest.Fields.requestGuid) _
+                                  & schma.Fn(Schema.SwitchRequest.Fields.GUID) _
                                   & " = '" & newID.ToString & "'")
 
         da.UpdateCommand = dbcmdSelect.BuildDbCommand()
@@ -312,10 +312,10 @@ Public Class SwitchRequest
       drRequestParam = dtSwitchRequestParameters.NewRow
       drRequestParam.Item(schSwitchRequestParameter.Fn(Schema.SwitchRequestParameter.Fields.requestGUID)) _
         = requestGUID
-      drRequestParam.Item(schSwitchRequestParameter.Fn(Schema.SwitchRequestParameter.Fields.ParamName)) _
+      drRequestParam.Item(schSwitchRequestParameter.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Name)) _
         = drParam(schSwitchScriptParameter.Fn(Schema.SwitchScriptParameter.Fields.paramName))
       ' paramValue receives the script parameter's relatedFieldGuid column.
-      drRequestParam.Item(schSwitchRequestParameter.Fn(Schema.SwitchRequestParameter.Fields.paramValue)) _
+      drRequestParam.Item(schSwitchRequestParameter.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Value)) _
         = drParam(schSwitchScriptParameter.Fn(Schema.SwitchScriptParameter.Fields.relatedFieldGuid))
       dtSwitchRequestParameters.Rows.Add(drRequestParam)
 
@@ -399,17 +399,17 @@ Public Class SwitchRequest
     With cmdCrafter
       .AddRawSQLText("UPDATE " & schma.TableName)
       .AddRawSQLText(" SET " & schma.Fn(Schema.SwitchRequest.Fields.status) _
-                     & " = " & CByte(DTO.Table.SwitchRequest.ProcessStatus.ProcessCanceled))
+                     & " = " & CByte(DTO.Table.SwitchRequest.ProcessStatus.Cancelled))
       .AddRawSQLText(" WHERE ")
-      .AddRawSQLText(schma.TableName & "." & schma.Fn(Schema.SwitchRequest.Fields.requestGuid).ToString & " = ")
-      .AddSQLParameter(schma.Fn(Schema.SwitchRequest.Fields.requestGuid),
+      .AddRawSQLText(schma.TableName & "." & schma.Fn(Schema.SwitchRequest.Fields.GUID).ToString & " = ")
+      .AddSQLParameter(schma.Fn(Schema.SwitchRequest.Fields.GUID),
         newID, DbType.Guid)
       .AddRawSQLText(" AND " & schma.Fn(Schema.SwitchRequest.Fields.status) _
                      & " = ")
       ' Only a request still in StatusCheck_Start is cancelled. One that is in process, finished
       ' or already cancelled is left unchanged and gives ReturnValue False.
       .AddSQLParameter(schma.Fn(Schema.SwitchRequest.Fields.status),
-        DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Start, DbType.Int16)
+        DTO.Table.SwitchRequest.ProcessStatus.NotExecuted, DbType.Int16)
     End With
     cmd = cmdCrafter.BuildDbCommand()
 
@@ -434,16 +434,16 @@ Public Class SwitchRequest
     Dim scriptStatus As DTO.Table.SwitchRequest.ProcessStatus = GetScriptStatusCode(reqID)
 
     Select Case scriptStatus
-      Case DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Start
+      Case DTO.Table.SwitchRequest.ProcessStatus.NotExecuted
         StatusReturn(p_modelState, "Not yet executed", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Completed
+      Case DTO.Table.SwitchRequest.ProcessStatus.Completed
         StatusReturn(p_modelState, "Completed successfully", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Failed
+      Case DTO.Table.SwitchRequest.ProcessStatus.Failed
         StatusReturn(p_modelState, "Failed, more to follow", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_InProcess
+      Case DTO.Table.SwitchRequest.ProcessStatus.InProcess
 
         ' This branch needs RequestId boxed as a Guid, while the line above also accepts its
         ' string form.
@@ -463,19 +463,19 @@ Public Class SwitchRequest
         p_modelState.HashTable.Add("Notification_Message", NotificationMessage_String)
         StatusReturn(p_modelState, "In Process...", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.ProcessCanceled
+      Case DTO.Table.SwitchRequest.ProcessStatus.Cancelled
         StatusReturn(p_modelState, "Process Cancelled", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_CompletedWithWarnings
+      Case DTO.Table.SwitchRequest.ProcessStatus.CompletedWithWarnings
         StatusReturn(p_modelState, "Completed with warnings", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_NotFound
+      Case DTO.Table.SwitchRequest.ProcessStatus.NotFound
         StatusReturn(p_modelState, "Process not found", scriptStatus)
 
       Case DTO.Table.SwitchRequest.ProcessStatus.Unattended
         StatusReturn(p_modelState, "Process unattended", scriptStatus)
 
-      Case DTO.Table.SwitchRequest.ProcessStatus.NotYetExecuted
+      Case DTO.Table.SwitchRequest.ProcessStatus.NotExecutedWebRequest
         StatusReturn(p_modelState, "Web request not yet executed", scriptStatus)
 
       Case Else
@@ -505,7 +505,7 @@ Public Class SwitchRequest
 
     DO_cmndCrafter.AddRawSQLText(" WHERE ")
     'SELECT SCHEMA
-    DO_cmndCrafter.AddSQLExpression(schSW.Fn(Schema.SwitchRequest.Fields.RequestGUID), "=", p_RequestID, DbType.Guid)
+    DO_cmndCrafter.AddSQLExpression(schSW.Fn(Schema.SwitchRequest.Fields.GUID), "=", p_RequestID, DbType.Guid)
     subCmd = DO_cmndCrafter.BuildDbCommand()
 
     result = DO_dao.DB.ExecuteScalar(subCmd)
@@ -516,7 +516,7 @@ Public Class SwitchRequest
       ' member fall to Case Else in Do_StatusCheck.
       _Status = CType(result, DTO.Table.SwitchRequest.ProcessStatus)
     Else
-      _Status = DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_NotFound
+      _Status = DTO.Table.SwitchRequest.ProcessStatus.NotFound
     End If
 
     Return _Status
@@ -765,10 +765,10 @@ Public Class SwitchRequest
         workOrderGUID = CType(modState.HashTable("WorkOrderGUID"), Guid)
       End If
 
-      If row.Table.Columns.Contains(Schema.SwitchRequest.Fields.PrecursorRequestGuid.ToString) _
-       AndAlso (row(Schema.SwitchRequest.Fields.PrecursorRequestGuid.ToString) IsNot DBNull.Value _
-       AndAlso row(Schema.SwitchRequest.Fields.PrecursorRequestGuid.ToString) IsNot Nothing) Then
-        precursorRequestGuid = CType(row(Schema.SwitchRequest.Fields.PrecursorRequestGuid.ToString), Guid)
+      If row.Table.Columns.Contains(Schema.SwitchRequest.Fields.PrecursorGUID.ToString) _
+       AndAlso (row(Schema.SwitchRequest.Fields.PrecursorGUID.ToString) IsNot DBNull.Value _
+       AndAlso row(Schema.SwitchRequest.Fields.PrecursorGUID.ToString) IsNot Nothing) Then
+        precursorRequestGuid = CType(row(Schema.SwitchRequest.Fields.PrecursorGUID.ToString), Guid)
       End If
 
       '--------------------------Submit Everything To DB------------------
@@ -786,10 +786,10 @@ Public Class SwitchRequest
       If encompassingSubmitSuccess AndAlso paramsSuccess Then
         'STATUS UPDATE!!!
         If modState.HashTable.ContainsKey("IsWebRequest") AndAlso DirectCast(modState.HashTable("IsWebRequest"), Boolean) Then
-          UpdateRequestStatus(requestID, DTO.Table.SwitchRequest.ProcessStatus.NotYetExecuted)
+          UpdateRequestStatus(requestID, DTO.Table.SwitchRequest.ProcessStatus.NotExecutedWebRequest)
         Else
           '  Only set status to 00000000 if it is not a web request
-          UpdateRequestStatus(requestID, DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Start)
+          UpdateRequestStatus(requestID, DTO.Table.SwitchRequest.ProcessStatus.NotExecuted)
         End If
 
       Else
@@ -818,8 +818,8 @@ Public Class SwitchRequest
     Dim schSP As New Schema.SwitchScriptParameter
 
     dt.Columns.Add(schRP.Fn(Schema.SwitchRequestParameter.Fields.requestGUID), GetType(Guid))
-    dt.Columns.Add(schRP.Fn(Schema.SwitchRequestParameter.Fields.ParamName), GetType(String))
-    dt.Columns.Add(schRP.Fn(Schema.SwitchRequestParameter.Fields.paramValue), GetType(String))
+    dt.Columns.Add(schRP.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Name), GetType(String))
+    dt.Columns.Add(schRP.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Value), GetType(String))
 
     Dim dr As DataRow
 
@@ -828,8 +828,8 @@ Public Class SwitchRequest
       dr = dt.NewRow
 
       dr(schRP.Fn(Schema.SwitchRequestParameter.Fields.requestGUID)) = requestGuid
-      dr(schRP.Fn(Schema.SwitchRequestParameter.Fields.ParamName)) = rows(i)(schSP.Fn(Schema.SwitchScriptParameter.Fields.paramName)).ToString
-      dr(schRP.Fn(Schema.SwitchRequestParameter.Fields.paramValue)) = rows(i).Item("Value").ToString
+      dr(schRP.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Name)) = rows(i)(schSP.Fn(Schema.SwitchScriptParameter.Fields.paramName)).ToString
+      dr(schRP.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Value)) = rows(i).Item("Value").ToString
 
       dt.Rows.Add(dr)
 
@@ -891,8 +891,8 @@ Public Class SwitchRequest
     ' parameters.
     cmdCrafter.AddRawSQLText($"UPDATE {GetType(Schema.SwitchRequest).Name} SET [{Schema.SwitchRequest.Fields.status.ToString}] = ")
     cmdCrafter.AddSQLParameter(Schema.SwitchRequest.Fields.status.ToString, status, DbType.Int32)
-    cmdCrafter.AddRawSQLText($" WHERE [{Schema.SwitchRequest.Fields.RequestGUID.ToString}] = ")
-    cmdCrafter.AddSQLParameter(Schema.SwitchRequest.Fields.RequestGUID.ToString, requestId, DbType.Guid)
+    cmdCrafter.AddRawSQLText($" WHERE [{Schema.SwitchRequest.Fields.GUID.ToString}] = ")
+    cmdCrafter.AddSQLParameter(Schema.SwitchRequest.Fields.GUID.ToString, requestId, DbType.Guid)
     Dim cmd = cmdCrafter.BuildDbCommand
 
     dao.DB.ExecuteNonQuery(cmd)
@@ -940,8 +940,8 @@ Public Class SwitchRequest
 
     With dtRow
       .Item(schSRP.Fn(Schema.SwitchRequestParameter.Fields.requestGUID)) = p_requestGUID
-      .Item(schSRP.Fn(Schema.SwitchRequestParameter.Fields.ParamName)) = p_ParamName
-      .Item(schSRP.Fn(Schema.SwitchRequestParameter.Fields.paramValue)) = p_paramValue
+      .Item(schSRP.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Name)) = p_ParamName
+      .Item(schSRP.Fn(Schema.SwitchRequestParameter.Fields.Parameter_Value)) = p_paramValue
     End With
     p_dtParams.Rows.Add(dtRow)
 
@@ -986,20 +986,20 @@ Public Class SwitchRequest
 
 
     _dbCmdCrafter.AddRawSQLText(" INSERT INTO " & schmSR.TableName)
-    _dbCmdCrafter.AddRawSQLText("( " & schmSR.Fn(Schema.SwitchRequest.Fields.RequestGUID))
+    _dbCmdCrafter.AddRawSQLText("( " & schmSR.Fn(Schema.SwitchRequest.Fields.GUID))
     _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.SwitchGUID))
-    _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.userId))
-    _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.scriptId))
+    _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.UserGUID))
+    _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.ScriptGUID))
     ' A Date parameter defaulted to Nothing equals Date.MinValue, so an omitted startDate leaves
     ' the schedule column out of the insert.
     If startDate <> Date.MinValue Then
-      _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.schedule))
+      _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.StartDate))
     End If
     If woGuid <> Guid.Empty Then
-      _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.woGuid))
+      _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.OrderGUID))
     End If
     If precursorGuid <> Guid.Empty Then
-      _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.PrecursorRequestGuid))
+      _dbCmdCrafter.AddRawSQLText(", " & schmSR.Fn(Schema.SwitchRequest.Fields.PrecursorGUID))
     End If
     ' The column list and the VALUES list below must add the optional columns under the same
     ' conditions and in the same order, or values land in the wrong columns.
@@ -1098,7 +1098,7 @@ Public Class SwitchRequest
     ' Here ScriptParameters must be a DataTable, while Do_AddRequest expects a DataSet.
     If SubmitRequest(requestId, scriptId, switchId, objUserPrivs.UserGUID, Guid.Empty, Guid.Empty) _
     And AddSwitchRequestParameters_Save(scriptParameters) Then
-      UpdateRequestStatus(requestId, DTO.Table.SwitchRequest.ProcessStatus.StatusCheck_Start)
+      UpdateRequestStatus(requestId, DTO.Table.SwitchRequest.ProcessStatus.NotExecuted)
     End If
 
   End Sub
@@ -1114,10 +1114,10 @@ Public Class SwitchRequest
     DO_cmndCrafter.AddRawSQLText("SELECT ")
     DO_cmndCrafter.AddRawSQLText(schSWRV.Fn(Schema.SwitchRequestReturnValue.Fields.ErrorMesssage) & ",")
     DO_cmndCrafter.AddRawSQLText(schSWRV.Fn(Schema.SwitchRequestReturnValue.Fields.NotificationMessage) & ",")
-    DO_cmndCrafter.AddRawSQLText(schSWRV.Fn(Schema.SwitchRequestReturnValue.Fields.ReturnMessage) & ",")
-    DO_cmndCrafter.AddRawSQLText(schSWRL.Fn(Schema.SwitchRequestLog.Fields.DateOfRequest) & ",")
-    DO_cmndCrafter.AddRawSQLText(schSWRL.Fn(Schema.SwitchRequestLog.Fields.RequestLogDetail) & ",")
-    DO_cmndCrafter.AddRawSQLText(schSWRL.Fn(Schema.SwitchRequestLog.Fields.VersionNumber))
+    DO_cmndCrafter.AddRawSQLText(schSWRV.Fn(Schema.SwitchRequestReturnValue.Fields.ReturnValue) & ",")
+    DO_cmndCrafter.AddRawSQLText(schSWRL.Fn(Schema.SwitchRequestLog.Fields.CommData) & ",")
+    DO_cmndCrafter.AddRawSQLText(schSWRL.Fn(Schema.SwitchRequestLog.Fields.EventData) & ",")
+    DO_cmndCrafter.AddRawSQLText(schSWRL.Fn(Schema.SwitchRequestLog.Fields.TraceData))
     DO_cmndCrafter.AddRawSQLText(" FROM ")
     ' The inner join returns no rows unless both a log entry and a return value exist for the
     ' request.

@@ -34,8 +34,8 @@ Public Class SwitchRequestParameterDetailed
     Private Shared Function Settings() As DAOBaseHelper
         Dim p As DAOBaseHelper = New DAOBaseHelper(New Common.Actions.SwitchRequestParameterDetailed, "SwitchRequestParameterDetailed")
         p.SourceSchema = New Common.Schema.View.SwitchRequestParameterDetailed
-        p.PrimarySortField = Common.Schema.View.SwitchRequestParameterDetailed.Fields.ListOrder.ToString
-        p.SecondarySortField = Common.Schema.View.SwitchRequestParameterDetailed.Fields.Description.ToString
+        p.PrimarySortField = Common.Schema.View.SwitchRequestParameterDetailed.Fields.SortOrder.ToString
+        p.SecondarySortField = Common.Schema.View.SwitchRequestParameterDetailed.Fields.Parameter_Name.ToString
         p.Displays.InsertUpdate = "SwitchRequestParameterDetailed.InsertUpdate"
         p.Displays.List = "SwitchRequestParameterDetailed.InsertUpdate"
         Return p
@@ -51,10 +51,10 @@ Public Class SwitchRequestParameterDetailed
     ''' apply to it.
     ''' </summary>
     Protected Overrides Sub DoSelect(ByVal p_modelState As ModelState)
-        Dim search As Group = New Group
+        Dim search As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group
         ' The GUID comes from the model state under the key "GUID". HashTable.Add throws if
         ' the model state already holds a "DataSet" entry.
-        search.AddItemToSearch(New Item(Common.Schema.SwitchRequestParameter.Fields.GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
+        search.AddItemToSearch(New Item(Common.Schema.SwitchRequestParameter.Fields.RequestGUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
         Dim ds As DataSet = DoList_WithSearch(p_modelState, search)
         p_modelState.HashTable.Add("DataSet", ds)
     End Sub

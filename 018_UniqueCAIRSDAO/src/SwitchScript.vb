@@ -142,7 +142,7 @@ Public Class SwitchScript
 
         dtChecked = CType(p_modelState.HashTable("DataTable"), DataTable)
         For Each dr As DataRow In dtChecked.Rows
-            If dr(scriptAssignmentRow.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssignmentGUID)) Is DBNull.Value Then
+            If dr(scriptAssignmentRow.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)) Is DBNull.Value Then
                 Assign(dr)
             ElseIf CBool(dr(scriptAssignmentRow.Fn(Schema.View.SwitchScriptAssociation.Fields.ChangesAllowed))) = False Then
                 UnAssign(dr)
@@ -168,7 +168,7 @@ Public Class SwitchScript
         Dim switchRow As Schema.Switch = New Schema.Switch()
         Dim scriptRunList As New List(Of Guid)
         Dim parameterTable As DataTable
-        Dim switchGuid As Guid = CType(p_modelState.HashTable(switchRow.Fn(Schema.Switch.Fields.SwitchGUID)), Guid)
+        Dim switchGuid As Guid = CType(p_modelState.HashTable(switchRow.Fn(Schema.Switch.Fields.GUID)), Guid)
 
         Dim tableName As String = CType(p_modelState.HashTable("Table_Name"), String)
         Dim rowState As SwitchScriptTableAssoc.DataRowState = CType(p_modelState.HashTable("RowState"), SwitchScriptTableAssoc.DataRowState)
@@ -209,7 +209,7 @@ Public Class SwitchScript
         sqlHelper.AddRawSQLText(" ," & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder).ToString() & " = ")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
         sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID) & " = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssignmentGuid)), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -282,7 +282,7 @@ Public Class SwitchScript
         sqlHelper.AddRawSQLText("DELETE FROM " & assignmentRow.TableName)
         sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssignmentGUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -356,10 +356,10 @@ Public Class SwitchScript
         Dim oracConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT " & switchTypeRow.Fn(Schema.Switch.Fields.SwitchType))
+        sqlText.AddRawSQLText("SELECT " & switchTypeRow.Fn(Schema.Switch.Fields.Switch_Type))
         sqlText.AddRawSQLText(" FROM " & switchTypeRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(switchTypeRow.Fn(Schema.Switch.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
+        sqlText.AddSQLExpression(switchTypeRow.Fn(Schema.Switch.Fields.GUID), "=", switchGUID, DbType.Guid)
 
         switchType = CByte(sqlHelper.DB.ExecuteScalar(sqlText.BuildDbCommand()))
 
@@ -383,11 +383,11 @@ Public Class SwitchScript
         ' The related table and field narrow the match only for Deleted and Modified rows. Added
         ' rows match on table, type and switch type alone.
         If rowState = Schema.SwitchScriptTableAssoc.DataRowState.Deleted OrElse rowState = Schema.SwitchScriptTableAssoc.DataRowState.Modified Then
-            tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.RelatedTableName.ToString(), "=", relatedTableName, DbType.String))
-            tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.RelatedFieldName.ToString(), "=", relatedFieldName, DbType.String))
+            tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.RelatedCAIRSTable.ToString(), "=", relatedTableName, DbType.String))
+            tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.RelatedCAIRSField.ToString(), "=", relatedFieldName, DbType.String))
         End If
         Dim switchType As Unique.DTO.Table.Switch.SwitchType = GetSwitchType(switchGuid)
-        tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.SwitchTypeID.ToString(), "=", switchType, DbType.Byte))
+        tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.SwitchType.ToString(), "=", switchType, DbType.Byte))
         ' For Added rows, only scripts with AddAtEnd = False are considered.
         If rowState = Schema.SwitchScriptTableAssoc.DataRowState.Added Then
             tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.AddAtEnd.ToString(), "=", False, DbType.Boolean))
@@ -885,7 +885,7 @@ Public Class SwitchScript
                 UpdateGUIDOrKeyFields(p_modelState, helperResults)
 
                 Dim orderedTableNameList() As String = GetTableNamesOrder()
-                For Each tableName In orderedTableNameList
+                For Each tableName As String In orderedTableNameList
                     ' SwitchScriptMain is listed before SwitchScriptParameter, so this field is
                     ' set before CustomUpdateOfScriptParameters reads it.
                     If tableName = "SwitchScriptMain" Then m_scriptMainDt = dsData.Tables(tableName)

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.Utilities
 Imports Unique.CAIRS.Localization.Localizer
@@ -7,7 +8,7 @@ Public Class SwitchScriptActionAssoc : Inherits DAOBase
         MyBase.New(Settings())
     End Sub
     Private Shared Function Settings() As DAOBaseHelper
-        Dim result As New DAOBaseHelper(New Common.Actions.SwitchScriptActionAssoc)
+        Dim result As New DAOBaseHelper(New Common.Actions.SwitchScriptActionAssoc, "SwitchScriptActionAssoc")
         Dim assocSchema As New Schema.SwitchScriptActionAssoc
         result.SourceSchema = assocSchema
         result.Displays.InsertUpdate = "SwitchScriptActionAssoc.InsertUpdate"

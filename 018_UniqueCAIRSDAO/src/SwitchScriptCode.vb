@@ -39,14 +39,13 @@ Public Class SwitchScriptCode : Inherits DAOBase
     If scriptDT.TableName <> "SwitchScriptMain" Then
       Throw New ArgumentException("Table passed in must be SwitchScriptMain")
     End If
-    Dim sGroup As New Group
-    sGroup._SearchOperator = Search.SearchOperator.Or
+    Dim sGroup As New Group(Search.SearchOperator.Or)
     For Each row As DataRow In scriptDT.Rows
       sGroup.AddItemToSearch(New Item(CType(Common.Schema.SwitchScriptCode.Fields.UID, Common.Schema.SwitchScriptCode.Fields).ToString, "=",
                                row.Item(CType(Common.Schema.SwitchScriptMain.Fields.UID, Common.Schema.SwitchScriptMain.Fields).ToString), DbType.Guid))
     Next
 
-    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, sGroup, Nothing)
+    Dim ds As DataSet = MyBase.DoList_WithSearch(modState, sGroup)
     ' Outside any Try, so an existing "DataSet" entry makes Add throw to the caller.
     modState.HashTable.Add("DataSet", ds)
 

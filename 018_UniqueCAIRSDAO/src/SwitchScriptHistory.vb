@@ -29,7 +29,7 @@ Public Class SwitchScriptHistory
         sett.SourceSchema = New Common.Schema.View.SwitchScriptHistory()
 
         sett.Actions.ListKey = ACTION_KEY_2
-        sett.PrimarySortField = Common.Schema.View.SwitchScriptHistory.Fields.SH_DateTime.ToString()
+        sett.PrimarySortField = Common.Schema.View.SwitchScriptHistory.Fields.Request_Date.ToString()
 
         sett.Displays.InsertUpdate = DISPLAY_KEYS_LIST
         sett.Displays.List = DISPLAY_KEYS_LIST
@@ -56,9 +56,9 @@ Public Class SwitchScriptHistory
         Dim mySchema As New Common.Schema.View.SwitchScriptHistory
         ' "GUID" holds the request log's id, not a history row id. Rows are matched on
         ' SwitchRequestLogID.
-        srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.View.SwitchScriptHistory.Fields.SwitchRequestLogID.ToString(), "=", p_modelState.HashTable("GUID"), System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.View.SwitchScriptHistory.Fields.GUID.ToString(), "=", p_modelState.HashTable("GUID"), System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
         ' DESC puts the newest script run first.
-        Dim orderBy As String = " ORDER BY " & mySchema.Fn(Common.Schema.View.SwitchScriptHistory.Fields.SH_DateTime, False) & " DESC "
+        Dim orderBy As String = " ORDER BY " & mySchema.Fn(Common.Schema.View.SwitchScriptHistory.Fields.Request_Date, False) & " DESC "
         Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(p_modelState, srch, m_settings.Displays.List, DoList_OrderByClause(p_modelState, orderBy), Nothing)
         ' Hashtable.Add throws if "DataSet" is already present.
         p_modelState.HashTable.Add("DataSet", ds)
@@ -82,7 +82,7 @@ Public Class SwitchScriptHistory
         dt = duh.FillDataTable(cmd.BuildDbCommand(True), mSchema.TableName, True, False)
 
         ' When no log matches, nothing is added to the HashTable.
-        If Not IsDataTableWithRows(dt) Then
+        If Not Utilities.ADOMod.IsDataTableWithRows(dt) Then
             Exit Sub
         End If
         ' Only the first matching row is copied.

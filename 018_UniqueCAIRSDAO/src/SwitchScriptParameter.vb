@@ -47,7 +47,7 @@ Public Class SwitchScriptParameter
         End If
         ' Each script row adds one GUID equality item, and the items are joined by OR. For
         ' example, three selected scripts give three clauses.
-        Dim grpSrch As New Utilities.Search.Group(Utilities.Search.SearchOperator.OR_List)
+        Dim grpSrch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
         For Each row As DataRow In dtSwitchScriptMain.Rows
             grpSrch.AddItemToSearch(New Utilities.Search.Item(Common.Schema.SwitchScriptParameter.Fields.SwitchScriptMainGuid.ToString, "=", row(Common.Schema.SwitchScriptMain.Fields.GetGuid.ToString), DbType.Guid))
         Next

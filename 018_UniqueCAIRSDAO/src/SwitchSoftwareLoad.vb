@@ -41,7 +41,7 @@ Public Class SwitchSoftwareLoad
             Dim srch As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[And])
             srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.SwitchSoftwareLoad.Fields.SSLSWGUID.ToString(), "=", p_modelState.HashTable.Item("GUID"), System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
-            Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(p_modelState, srch, Nothing)
+            Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(p_modelState, srch)
             ' Hashtable.Add throws if "DataSet" is already present.
             p_modelState.HashTable.Add("DataSet", ds)
         Else
@@ -55,7 +55,7 @@ Public Class SwitchSoftwareLoad
 
         ' "SwitchType" is bound as Int32, so it must hold a value convertible to an integer.
         srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.SwitchSoftwareLoad.Fields.SSL_Type.ToString(), "=", modState.HashTable("SwitchType"), System.Data.DbType.Int32, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-        Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(modState, srch, Nothing)
+        Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(modState, srch)
         modState.HashTable.Add("DataSet", ds)
     End Sub
 End Class

@@ -320,9 +320,9 @@ Public Class SwitchSoftwareManagement
         v_SwitchFeatureSoftwareAssoc_Process.ProcessRequest(v_ModState_SwitchFeatureSoftwareAssoc, m_UserPrivs)
         v_DataSet = CType(v_ModState_SwitchFeatureSoftwareAssoc.HashTable("DataSet"), DataSet)
 
-        Dim v_Group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OR_)
+        Dim v_Group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
         For Each v_datarow As DataRow In v_DataSet.Tables("SwitchFeatureSoftwareAssoc").Rows
-            v_Group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureCode.Fields.GUID.ToString, "=", v_datarow(Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchFeatureCodeGUID.ToString), DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+            v_Group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureCode.Fields.GUID.ToString, "=", v_datarow(Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString), DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
         Next
 
         Dim _SwitchFeatureCode As New SwitchFeatureCode
@@ -364,7 +364,7 @@ Public Class SwitchSoftwareManagement
         Dim v_ReturnDS As New DataSet
 
         'Let's get details about this particular switch feature code.
-        Dim v_SearchGroup_SwitchFeatureCode_ByCode As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_)
+        Dim v_SearchGroup_SwitchFeatureCode_ByCode As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         v_SearchGroup_SwitchFeatureCode_ByCode.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureCode.Fields.GUID.ToString, "=", v_SwitchFeatureCodeGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         Dim _SwitchFeatureCode As New SwitchFeatureCode
@@ -374,7 +374,7 @@ Public Class SwitchSoftwareManagement
         v_ReturnDS.Merge(CType(_MState_SwitchFeatureCode_ListBySoftwareLoad.HashTable("DataSet"), DataSet))
 
 
-        Dim v_SearchGroup_SwitchFeatureCodeCustomField As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_)
+        Dim v_SearchGroup_SwitchFeatureCodeCustomField As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         v_SearchGroup_SwitchFeatureCodeCustomField.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureCodeCustomField.Fields.SwitchFeatureCodeGUID.ToString, "=", v_SwitchFeatureCodeGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         Dim _SwitchFeatureCodeCustomField As New SwitchFeatureCodeCustomField
@@ -383,7 +383,7 @@ Public Class SwitchSoftwareManagement
         _SwitchFeatureCodeCustomField.ProcessRequest(_MState_SwitchFeatureCodeCustomField_List, m_UserPrivs)
         v_ReturnDS.Merge(CType(_MState_SwitchFeatureCodeCustomField_List.HashTable("DataSet"), DataSet))
 
-        Dim v_SearchGroup_SwitchFeatureCodeCustomFldList As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OR_)
+        Dim v_SearchGroup_SwitchFeatureCodeCustomFldList As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
         ' Relies on the custom field merge above having added this table.
         For Each v_datarow As DataRow In v_ReturnDS.Tables("SwitchFeatureCodeCustomField").Rows
             v_SearchGroup_SwitchFeatureCodeCustomFldList.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureCodeCustomFieldList.Fields.SwitchFeatureCodeCustomFieldGUID.ToString, "=", v_datarow(Schema.SwitchFeatureCodeCustomField.Fields.GUID.ToString), DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
@@ -405,8 +405,8 @@ Public Class SwitchSoftwareManagement
 
         Dim _SwitchFeatureDependency As New SwitchFeatureDependency
         Dim _MState_SwitchFeatureDependency_List As New Utilities.ModelState("SwitchFeatureDependency.LIST")
-        Dim v_SearchGroup_SwitchFeatureDependency As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_)
-        v_SearchGroup_SwitchFeatureDependency.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureDependency.Fields.DependantSwitchFeatureCodeGUID.ToString, "=", v_SwitchFeatureCodeGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        Dim v_SearchGroup_SwitchFeatureDependency As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
+        v_SearchGroup_SwitchFeatureDependency.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureDependency.Fields.CodeGuid.ToString, "=", v_SwitchFeatureCodeGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
         _MState_SwitchFeatureDependency_List.HashTable.Add("SearchController_SearchGroup", v_SearchGroup_SwitchFeatureDependency)
         _SwitchFeatureDependency.ProcessRequest(_MState_SwitchFeatureDependency_List, m_UserPrivs)
         v_ReturnDS.Merge(CType(_MState_SwitchFeatureDependency_List.HashTable("DataSet"), DataSet))

@@ -37,10 +37,10 @@ Public Class SwitchSpecificConfig : Inherits DAOBase
         Dim swType As SwitchType = CType(p_modelState.HashTable("SwitchType"), SwitchType)
         Select Case swType
 
-            Case SwitchType.Cisco 'only available for cisco switches...
+            Case SwitchType.Unified_Communications_Manager 'only available for cisco switches...
                 ' Calls the overload that takes a display list, not this override, so there is
                 ' no recursion.
-                DoList(p_modelState, New SwitchSettingsCisco.DisplayList, True)
+                DoList(p_modelState, New Common.Display.Keys.SwitchSettingsCisco.DisplayList, True)
 
             ' Other switch types get an informational message instead of an empty list.
             Case Else

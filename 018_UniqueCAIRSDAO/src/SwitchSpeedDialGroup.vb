@@ -55,7 +55,7 @@ Public Class SwitchSpeedDialGroup
        ''' </summary>
        Friend Shared Function ListSwitchSpeedDialGroupBySwitch(ByVal switchGuid As Guid, ByVal daoHelper As DAOHelper) As Hashtable
            Dim q As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
-           q.AddRawSQLText("SELECT " & Common.Schema.SwitchSpeedDialGroup.Fields.GUID.ToString & "," & Common.Schema.SwitchSpeedDialGroup.Fields.Name.ToString & " FROM ")
+           q.AddRawSQLText("SELECT " & Common.Schema.SwitchSpeedDialGroup.Fields.GUID.ToString & "," & Common.Schema.SwitchSpeedDialGroup.Fields.GroupNumber.ToString & " FROM ")
            q.AddRawSQLText(Common.Schema.SwitchSpeedDialGroup.TblName & " WHERE ")
            q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
            ' Using closes the reader even when Add throws.
@@ -114,7 +114,7 @@ Public Class SwitchSpeedDialGroup
            q.AddRawSQLText("SELECT GUID FROM " & Common.Schema.SwitchSpeedDialGroup.TblName & " WHERE ")
            q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
            q.AddRawSQLText(" AND ")
-           q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.Name.ToString, "=", intName, DbType.String)
+           q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.GroupNumber.ToString, "=", intName, DbType.String)
            Dim b As Object = daoHelper.DB.ExecuteScalar(q.BuildDbCommand(True))
            If Not b Is DBNull.Value Then
                Return (CType(b, Guid))
@@ -133,7 +133,7 @@ Public Class SwitchSpeedDialGroup
            q.AddRawSQLText("SELECT * FROM " & Common.Schema.SwitchSpeedDialGroup.TblName & " WHERE ")
            q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
            q.AddRawSQLText(" AND ")
-           q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.Name.ToString, "=", intName, DbType.String)
+           q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.GroupNumber.ToString, "=", intName, DbType.String)
            Dim b As DataSet = daoHelper.DB.ExecuteDataSet(q.BuildDbCommand(True))
            Return (b)
        End Function

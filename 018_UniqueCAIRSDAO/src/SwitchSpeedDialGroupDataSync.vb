@@ -17,8 +17,8 @@ Public Class SwitchSpeedDialGroupDataSync
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim DAO As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchSpeedDialGroupDataSync, "SwitchSpeedDialGroupDataSync")
-        DAO.ParentGuidFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
-        DAO.DeleteFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
+        DAO.ParentGuidFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
+        DAO.DeleteFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
         DAO.SourceSchema = New Unique.CAIRS.Common.Schema.SwitchSpeedDialGroupDataSync
         DAO.Displays.InsertUpdate = "SwitchSpeedDialGroupDataSync.InsertUpdate"
         DAO.Displays.List = "SwitchSpeedDialGroupDataSync.List"
@@ -60,6 +60,6 @@ Public Class SwitchSpeedDialGroupDataSync
     ''' </summary>
     Protected Overrides Sub AddAdditionalSearchCriteria(ByVal projectGuid As Guid, ByVal cmdBldr As Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder, ByVal searchText As String, ByVal notInSwitch As Boolean)
         'Only searches by the switch data DN number.
-        cmdBldr.AddSQLExpression(SwitchSpeedDialGroupMember.Fields.Switch_Data_DN.ToString, "=", searchText, DbType.String)
+        cmdBldr.AddSQLExpression(Common.Schema.SwitchSpeedDialGroupMember.Fields.Switch_Data_DN.ToString, "=", searchText, DbType.String)
     End Sub
 End Class

@@ -74,7 +74,7 @@ Public Class SwitchSpeedDialGroupMember
 		Dim search As Group = New Group
 		' The "GUID" value is matched against SpeedDialGroupGUID, so it must be the parent
 		' group's GUID. All members of that group are returned.
-		search.AddItemToSearch(New Item(Common.Schema.SwitchSpeedDialGroupMember.Fields.SpeedDialGroupGUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
+		search.AddItemToSearch(New Item(Common.Schema.SwitchSpeedDialGroupMember.Fields.SwitchSpeedDialGroupGUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
 		Dim ds As DataSet = DoList_WithSearch(p_modelState, search)
 		p_modelState.HashTable.Add("DataSet", ds)
 	End Sub

@@ -123,9 +123,9 @@ End Function
         If Not p_modelState.HashTable.Contains("GUID") Then Throw New ArgumentNullException("GUID is a required field")
         If Not p_modelState.HashTable.Contains("SwitchGUID") Then Throw New NullReferenceException("SwitchGUID is a required field")
 
-        Dim dataSync_RecordsToSync As SwitchSyncProject.RecordsToSync = Nothing
+        Dim dataSync_RecordsToSync As DTO.Table.SwitchSyncProject.RecordsToSync = Nothing
 
-        If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then dataSync_RecordsToSync = CType(p_modelState.HashTable("SwitchDataSync.RecordsToSync"), SwitchSyncProject.RecordsToSync)
+        If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then dataSync_RecordsToSync = CType(p_modelState.HashTable("SwitchDataSync.RecordsToSync"), DTO.Table.SwitchSyncProject.RecordsToSync)
 
         Dim projectGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
 

@@ -338,10 +338,10 @@ Partial Public Class SwitchSync
     End If
 
     'Check if the Port Name exist on the switch
-    Dim guidSwitch As Guid = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.Switch_GUID))
-    Dim strPortName As String = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.PortName))
-    Dim strDirectory As String = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.DirectoryNumber))
-    Dim byteButtonNumber As Byte = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.ButtonNumber))
+    Dim guidSwitch As Guid = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID))
+    Dim strPortName As String = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.Port_Name))
+    Dim strDirectory As String = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.Directory_Number))
+    Dim byteButtonNumber As Byte = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.Button_Number))
 
     Dim portCardType As PortDetail.CardType
     Dim guidPort As Guid
@@ -364,7 +364,7 @@ Partial Public Class SwitchSync
       Else
         nsplRow = dtNumberPlanListing.Rows(0)
         blnNumberExists = True
-        guidNumberPlanListing = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.NumberPlanListingGUID))
+        guidNumberPlanListing = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.GUID))
       End If
 
     Else
@@ -377,7 +377,7 @@ Partial Public Class SwitchSync
         Else
           nsplRow = dtNumberPlanListing.Rows(0)
           blnNumberExists = True
-          guidNumberPlanListing = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.NumberPlanListingGUID))
+          guidNumberPlanListing = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.GUID))
         End If
       Else
         blnNumberExists = False
@@ -441,11 +441,11 @@ Partial Public Class SwitchSync
                 If guidNumberPlanListing <> guidNPL Then
                   dtNumberPlanListing = GetNumberPlanListing_GUID(guidNPL)
                   nsplRow = dtNumberPlanListing.Rows(0)
-                  Dim strNewDirectory As String = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.DirectoryNumber))
+                  Dim strNewDirectory As String = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.Directory_Number))
                   Dim guidSwitchNew As Guid = nsplRow(nspl.Fn(Schema.NumberPlanListing.Fields.SwitchGuid))
                   Dim sw As New Schema.Switch
                   Dim dtSwitch As DataTable = GetSwitch_GUID(guidSwitchNew)
-                  Dim strSwitchNameNew As String = dtSwitch.Rows(0).Item(sw.Fn(Schema.Switch.Fields.SwitchName))
+                  Dim strSwitchNameNew As String = dtSwitch.Rows(0).Item(sw.Fn(Schema.Switch.Fields.Switch_Name))
                   blnPortNumberShouldBeSet = True
                   p_modelState.HashTable("portName") = strPortName
                   p_modelState.HashTable("buttonNumber") = byteButtonNumber
@@ -515,7 +515,7 @@ Partial Public Class SwitchSync
     Dim dtSwitchSync_EWSD_SetDevice As DataTable = ds.Tables(sw_setdev.TableName)
     Dim drSwitchSync_EWSD_SetDevice As DataRow = dtSwitchSync_EWSD_SetDevice.Rows(0)
 
-    Dim guidSwitchSync_EWSD_SetDevice_Record As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchSync_EWSD_SetDevice_GUID))
+    Dim guidSwitchSync_EWSD_SetDevice_Record As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.GUID))
     Dim dataSyncStatus As DataSync.SwitchDataStatus = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.DataSyncStatus))
     Dim switchGUID As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchReports_Switch_GUID))
 
@@ -527,7 +527,7 @@ Partial Public Class SwitchSync
     ' Only when skipping the count, the view row's NumberPlanListing_GUID is replaced with the
     ' set device's SetMainGuid before the update.
     If skipOutOfSyncLogCount Then
-      dr.Item(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.NumberPlanListing_GUID)) = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SetMainGuid))
+      dr.Item(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.NumberPlanListingGUID)) = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SetMainGuid))
     End If
     Do_SetDeviceUpdateRecord_MultiTablesView(dtSwitchSyncNSetDeviceList, directoryExtension, portSearchKey, dataSyncStatus)
 
@@ -556,7 +556,7 @@ Partial Public Class SwitchSync
 
         Dim nextSwitchSync_EWSD_SetDevice_GUID As Guid
         For Each intButtonRow As DataRow In dt.Rows
-          nextSwitchSync_EWSD_SetDevice_GUID = intButtonRow.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchSync_EWSD_SetDevice_GUID))
+          nextSwitchSync_EWSD_SetDevice_GUID = intButtonRow.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.GUID))
           DeleteSwitchSync_EWSD_SetDevice_GUID(nextSwitchSync_EWSD_SetDevice_GUID)
         Next
         ' For example, 10 out of sync with 3 MODRECS rows gives 10 - 1 - 3 = 6.

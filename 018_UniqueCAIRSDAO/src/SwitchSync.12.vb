@@ -88,7 +88,7 @@ Partial Public Class SwitchSync
     Dim cnn As DbConnection = doHelper.DB.CreateConnection
     ' The status is always ProcessStatus.Complete here, whatever text is passed in syncDetails.
     ' Callers cannot set any other state through this method.
-    Dim sCmd As DbCommand = UpdateSyncDetails_SyncStatus_SwitchSyncLogCommand(doHelper, requestGUID, syncDetails, SwitchRequest.ProcessStatus.Complete)
+    Dim sCmd As DbCommand = UpdateSyncDetails_SyncStatus_SwitchSyncLogCommand(doHelper, requestGUID, syncDetails, Common.Schema.SwitchRequest.ProcessStatus.Complete)
     iResult = doHelper.DB.ExecuteNonQuery(sCmd)
   End Sub
 
@@ -200,7 +200,7 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.CallPickUpGroupGUID), "=", Guid.Empty, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.GUID), "=", Guid.Empty, DbType.Guid)
     Return sb.BuildDbCommand(True)
   End Function
 
@@ -213,7 +213,7 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.CallPickUpGroupGUID), "=", callPickUpGroupGUID, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.GUID), "=", callPickUpGroupGUID, DbType.Guid)
     Return sb.BuildDbCommand(True)
   End Function
 

@@ -10,13 +10,13 @@ Partial Public Class SwitchSync
     ''' Returns every member row of one intercom group, or an empty result when the group has none.
     ''' </summary>
     Private Function GetIntercomGroupMember_IntercomGroupGUIDCommand(ByVal doHelper As DAOHelper, ByVal intercomGroupGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New IntercomGroupMember
+        Dim theTable As New Common.Schema.IntercomGroupMember
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         ' SELECT * returns every column in table order, so a schema change alters the result shape
         ' for every command in this class.
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(IntercomGroupMember.Fields.IntercomGroup_GUID, False), "=", intercomGroupGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID, False), "=", intercomGroupGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -25,11 +25,11 @@ Partial Public Class SwitchSync
     ''' one button.
     ''' </summary>
     Private Function GetIntercomGroupMember_SetButtonGUIDCommand(ByVal doHelper As DAOHelper, ByVal setButtonGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New IntercomGroupMember
+        Dim theTable As New Common.Schema.IntercomGroupMember
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(IntercomGroupMember.Fields.SetButton_GUID, False), "=", setButtonGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.IntercomGroupMember.Fields.SetButtonGUID, False), "=", setButtonGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -42,24 +42,24 @@ Partial Public Class SwitchSync
     ''' reader still reports every column of the table.
     ''' </summary>
     Private Function GetNumberPlanListing_Command(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
-        Dim theTable As New NumberPlanListing
+        Dim theTable As New Common.Schema.NumberPlanListing
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
 
         ' Here the column name comes from the field's ToString rather than from Fn as in the other
         ' methods, so renaming the enum member changes the SQL text.
-        theCommandBuilder.AddSQLExpression(NumberPlanListing.Fields.GUID.ToString, "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(Common.Schema.NumberPlanListing.Fields.GUID.ToString, "=", Guid.Empty, DbType.Guid)
 
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
     Private Function GetNumberPlanListing_SwitchGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New NumberPlanListing
+        Dim theTable As New Common.Schema.NumberPlanListing
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.Switch_GUID, False), "=", switchGUID, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.SwitchGUID, False), "=", switchGUID, DbType.String)
 
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
@@ -69,14 +69,14 @@ Partial Public Class SwitchSync
     ''' not returned.
     ''' </summary>
     Private Function GetNumberPlanListing_SwitchGUID_DirectoryNumberCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal directoryNumber As String) As System.Data.Common.DbCommand
-        Dim theTable As New NumberPlanListing
+        Dim theTable As New Common.Schema.NumberPlanListing
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
 
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.DirectoryNumber, False), "=", directoryNumber, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.Directory_Number, False), "=", directoryNumber, DbType.String)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.Switch_GUID, False), "=", switchGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" )")
 
         Return theCommandBuilder.BuildDbCommand(True)
@@ -88,30 +88,30 @@ Partial Public Class SwitchSync
     ''' sorts after endRange, no row can match.
     ''' </summary>
     Private Function GetNumberPlanListing_SwitchGUID_DirectoryNumberBeg_DirectoryNumberEndCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal beginingRange As String, ByVal endRange As String) As System.Data.Common.DbCommand
-        Dim theTable As New NumberPlanListing
+        Dim theTable As New Common.Schema.NumberPlanListing
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
 
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.Switch_GUID, False), "=", switchGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" AND (")
         ' Each bound sits in its own AND group. The raw " AND (" and " )" pieces must stay paired
         ' around the expression or the SQL will not parse.
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.DirectoryNumber, False), ">=", beginingRange, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.Directory_Number, False), ">=", beginingRange, DbType.String)
         theCommandBuilder.AddRawSQLText(" )")
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.DirectoryNumber, False), "<=", endRange, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.Directory_Number, False), "<=", endRange, DbType.String)
         theCommandBuilder.AddRawSQLText(" )")
 
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
     Private Function GetNumberPlanListing_GUIDCommand(ByVal doHelper As DAOHelper, ByVal numberPlanListingGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New NumberPlanListing
+        Dim theTable As New Common.Schema.NumberPlanListing
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanListing.Fields.GUID, False), "=", numberPlanListingGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False), "=", numberPlanListingGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -141,7 +141,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanSiteAssociation.Fields.NumberPlan_GUID, False), "=", numberPlanGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(NumberPlanSiteAssociation.Fields.NumberPlanGUID, False), "=", numberPlanGUID, DbType.Guid)
 
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
@@ -159,7 +159,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * FROM " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(ProfileSwitchAssociation.Fields.Profile_GUID, False), "=", profileGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(ProfileSwitchAssociation.Fields.ProfileGUID, False), "=", profileGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -168,11 +168,11 @@ Partial Public Class SwitchSync
 #Region "PortDetail"
 
     Private Function GetPortDetail_PortGUIDCommand(ByVal doHelper As DAOHelper, ByVal portGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New PortDetail
+        Dim theTable As New Common.Schema.PortDetail
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(PortDetail.Fields.GUID, False), "=", portGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.PortDetail.Fields.GUID, False), "=", portGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -181,13 +181,13 @@ Partial Public Class SwitchSync
     ''' returned.
     ''' </summary>
     Private Function GetPortDetails_PortGroupGUID_PortNameCommand(ByVal doHelper As DAOHelper, ByVal portGroup_PortGroupGUID As Guid, ByVal portName As String) As System.Data.Common.DbCommand
-        Dim theTable As New PortDetail
+        Dim theTable As New Common.Schema.PortDetail
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(PortDetail.Fields.PortName, False), "=", portName, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), "=", portName, DbType.String)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(PortDetail.Fields.PortGroup_GUID, False), "=", portGroup_PortGroupGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, False), "=", portGroup_PortGroupGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" )")
 
         Return theCommandBuilder.BuildDbCommand(True)
@@ -198,7 +198,7 @@ Partial Public Class SwitchSync
     ''' the whole table.
     ''' </summary>
     Private Function GetPortDetailsTableSetupCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
-        Dim theTable As New PortDetail
+        Dim theTable As New Common.Schema.PortDetail
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         Return theCommandBuilder.BuildDbCommand(True)
@@ -210,8 +210,8 @@ Partial Public Class SwitchSync
     ''' column with that name.
     ''' </summary>
     Private Function GetPortDetailsCairsDataCommand(ByVal doHelper As DAOHelper, ByVal dtcairsPortGroup As DataTable) As System.Data.Common.DbCommand
-        Dim thePort As New PortDetail
-        Dim thePortGroup As New PortGroup
+        Dim thePort As New Common.Schema.PortDetail
+        Dim thePortGroup As New Common.Schema.PortGroup
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & thePort.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
@@ -227,21 +227,21 @@ Partial Public Class SwitchSync
             For Each currentDRCairsPortGroup In dtcairsPortGroup.Rows
                 ' The GUID column of every row must hold a Guid. A DBNull value makes CType throw
                 ' InvalidCastException, and no command is returned.
-                currentCairsPortGroupGUID = CType(currentDRCairsPortGroup(thePortGroup.Fn(PortGroup.Fields.GUID, False)), Guid)
+                currentCairsPortGroupGUID = CType(currentDRCairsPortGroup(thePortGroup.Fn(Common.Schema.PortGroup.Fields.GUID, False)), Guid)
                 ' The first row adds a bare equality and every later row adds " OR ( ... )". Three
                 ' rows give PortGroup_GUID = a OR ( PortGroup_GUID = b ) OR ( PortGroup_GUID = c
                 ' ), with one value per row, so the command grows with the row count.
                 If Not first Then
                     first = True
-                    theCommandBuilder.AddSQLExpression(thePort.Fn(PortDetail.Fields.PortGroup_GUID, False), "=", currentCairsPortGroupGUID, DbType.Guid)
+                    theCommandBuilder.AddSQLExpression(thePort.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, False), "=", currentCairsPortGroupGUID, DbType.Guid)
                 Else
                     theCommandBuilder.AddRawSQLText(" OR (")
-                    theCommandBuilder.AddSQLExpression(thePort.Fn(PortDetail.Fields.PortGroup_GUID, False), "=", currentCairsPortGroupGUID, DbType.Guid)
+                    theCommandBuilder.AddSQLExpression(thePort.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, False), "=", currentCairsPortGroupGUID, DbType.Guid)
                     theCommandBuilder.AddRawSQLText(" )")
                 End If
             Next currentDRCairsPortGroup
         Else
-            theCommandBuilder.AddSQLExpression(thePort.Fn(PortDetail.Fields.PortGroup_GUID, False), "=", Guid.Empty, DbType.Guid)
+            theCommandBuilder.AddSQLExpression(thePort.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, False), "=", Guid.Empty, DbType.Guid)
         End If
 
         Return theCommandBuilder.BuildDbCommand(True)
@@ -256,9 +256,9 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(PortDetail.Fields.PortGroup_GUID, False), "=", portGroupGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, False), "=", portGroupGUID, DbType.Guid)
         ' Rows come back sorted by PortName as text, so "Port10" sorts before "Port2".
-        theCommandBuilder.AddRawSQLText(" ORDER BY " & theTable.Fn(PortDetail.Fields.PortName, False))
+        theCommandBuilder.AddRawSQLText(" ORDER BY " & theTable.Fn(Common.Schema.PortDetail.Fields.Port_Name, False))
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -271,11 +271,11 @@ Partial Public Class SwitchSync
     ''' GetPortDetailsCairsDataCommand as long as they keep the GUID column.
     ''' </summary>
     Private Function GetPortGroup_SwitchGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New PortGroup
+        Dim theTable As New Common.Schema.PortGroup
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(PortGroup.Fields.Switch_GUID, False), "=", switchGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.PortGroup.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -292,7 +292,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButton.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -303,16 +303,16 @@ Partial Public Class SwitchSync
         theCommandBuilder.AddRawSQLText(" WHERE ")
         ' dirExtension_SetButtonGUID is matched against the button's own GUID, not against a set
         ' key.
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButton.Fields.GUID, False), "=", dirExtension_SetButtonGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.GUID, False), "=", dirExtension_SetButtonGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
     Private Function GetSetButton_SetGUIDCommand(ByVal doHelper As DAOHelper, ByVal setGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New SetButton
+        Dim theTable As New Common.Schema.SetButton
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButton.Fields.Set_GUID, False), "=", setGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.Set_GUID, False), "=", setGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -321,13 +321,13 @@ Partial Public Class SwitchSync
     ''' the button number must match.
     ''' </summary>
     Private Function GetSetButton_SetGUID_ButtonNumberCommand(ByVal doHelper As DAOHelper, ByVal setGUID As Guid, ByVal buttonNumber As Byte) As System.Data.Common.DbCommand
-        Dim theTable As New SetButton
+        Dim theTable As New Common.Schema.SetButton
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButton.Fields.Set_GUID, False), "=", setGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.Set_GUID, False), "=", setGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButton.Fields.ButtonNumber, False), "=", buttonNumber, DbType.Byte)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.ButtonNumber, False), "=", buttonNumber, DbType.Byte)
         theCommandBuilder.AddRawSQLText(" )")
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
@@ -341,11 +341,11 @@ Partial Public Class SwitchSync
     ''' rather than on the table's own GUID.
     ''' </summary>
     Private Function GetSetButtonFeatures_BlankCommand(ByVal doHelper As DAOHelper) As System.Data.Common.DbCommand
-        Dim theTable As New SetButtonFeatures
+        Dim theTable As New Common.Schema.SetButtonFeatures
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButtonFeatures.Fields.SwitchFeature_GUID, False), "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButtonFeatures.Fields.SwitchFeature_GUID, False), "=", Guid.Empty, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -354,11 +354,11 @@ Partial Public Class SwitchSync
     ''' none.
     ''' </summary>
     Private Function GetSetButtonFeatures_SetButtonGUIDCommand(ByVal doHelper As DAOHelper, ByVal setButtonGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New SetButtonFeatures
+        Dim theTable As New Common.Schema.SetButtonFeatures
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetButtonFeatures.Fields.SetButton_GUID, False), "=", setButtonGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButtonFeatures.Fields.SetButton_GUID, False), "=", setButtonGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -375,7 +375,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetMain.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetMain.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -384,7 +384,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetMain.Fields.GUID, False), "=", setMainGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetMain.Fields.GUID, False), "=", setMainGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -395,7 +395,7 @@ Partial Public Class SwitchSync
         theCommandBuilder.AddRawSQLText(" WHERE ")
         ' Finds the set that sits on a port. portGUID is compared with the PortDetail_GUID column,
         ' not with the set's own GUID.
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetMain.Fields.PortDetail_GUID, False), "=", portGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetMain.Fields.PortDetail_GUID, False), "=", portGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -404,11 +404,11 @@ Partial Public Class SwitchSync
 #Region "SetTemplate"
 
     Private Function GetSetTemplate_GUIDCommand(ByVal doHelper As DAOHelper, ByVal setTemplateGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New SetTemplate
+        Dim theTable As New Common.Schema.SetTemplate
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetTemplate.Fields.GUID, False), "=", setTemplateGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.GUID, False), "=", setTemplateGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -417,11 +417,11 @@ Partial Public Class SwitchSync
     ''' switch name.
     ''' </summary>
     Private Function GetSetTemplate_SetTypeGUIDCommand(ByVal doHelper As DAOHelper, ByVal setTypeGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New SetTemplate
+        Dim theTable As New Common.Schema.SetTemplate
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetTemplate.Fields.SetType_GUID, False), "=", setTypeGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetType_GUID, False), "=", setTypeGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -430,13 +430,13 @@ Partial Public Class SwitchSync
     ''' returned.
     ''' </summary>
     Private Function GetSetTemplate_SetTypeGUID_SetNameInSwitchCommand(ByVal doHelper As DAOHelper, ByVal setTypeGUID As Guid, ByVal setNameInSwitch As String) As System.Data.Common.DbCommand
-        Dim theTable As New SetTemplate
+        Dim theTable As New Common.Schema.SetTemplate
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetTemplate.Fields.SetType_GUID, False), "=", setTypeGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetType_GUID, False), "=", setTypeGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetTemplate.Fields.SetNameInSwitch, False), "=", setNameInSwitch, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetNameInSwitch, False), "=", setNameInSwitch, DbType.String)
         theCommandBuilder.AddRawSQLText(" )")
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
@@ -446,11 +446,11 @@ Partial Public Class SwitchSync
 #Region "SetType"
 
     Private Function GetSetType_GUIDCommand(ByVal doHelper As DAOHelper, ByVal setTypeGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New SetType
+        Dim theTable As New Common.Schema.SetType
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetType.Fields.GUID, False), "=", setTypeGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetType.Fields.GUID, False), "=", setTypeGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -459,11 +459,11 @@ Partial Public Class SwitchSync
     ''' database collation, not from this code.
     ''' </summary>
     Private Function GetSetType_SetTypeNameCommand(ByVal doHelper As DAOHelper, ByVal setTypeName As String) As System.Data.Common.DbCommand
-        Dim theTable As New SetType
+        Dim theTable As New Common.Schema.SetType
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetType.Fields.SetTypeName, False), "=", setTypeName, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetType.Fields.Set_Type_Name, False), "=", setTypeName, DbType.String)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -471,13 +471,13 @@ Partial Public Class SwitchSync
     ''' Both codes are Bytes and both must match. The manufacturer test sits in its own AND group.
     ''' </summary>
     Private Function GetSetType_CategoryType_SetManufacturerCommand(ByVal doHelper As DAOHelper, ByVal categoryType As Byte, ByVal setManufacturer As Byte) As System.Data.Common.DbCommand
-        Dim theTable As New SetType
+        Dim theTable As New Common.Schema.SetType
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetType.Fields.CategoryType, False), "=", categoryType, DbType.Byte)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetType.Fields.Set_Category, False), "=", categoryType, DbType.Byte)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SetType.Fields.SetManufacturer, False), "=", setManufacturer, DbType.Byte)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetType.Fields.Set_Manufacturer, False), "=", setManufacturer, DbType.Byte)
         theCommandBuilder.AddRawSQLText(" )")
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
@@ -490,7 +490,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Site.Fields.GUID, False), "=", siteGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.Site.Fields.GUID, False), "=", siteGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 #End Region
@@ -498,15 +498,15 @@ Partial Public Class SwitchSync
 #Region "SpeedDialGroup"
 
     Private Function GetSpeedDialGroup_SwitchGUID_DirectoryLineGUIDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal directoryLineGUID As Guid) As System.Data.Common.DbCommand
-        Dim theTable As New SpeedDialGroup
+        Dim theTable As New Common.Schema.SpeedDialGroup
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SpeedDialGroup.Fields.Switch_GUID, False), "=", switchGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SpeedDialGroup.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" AND (")
         ' The directoryLineGUID argument is compared with the SetMain_GUID column, so callers pass
         ' a SetMain key here.
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SpeedDialGroup.Fields.SetMain_GUID, False), "=", directoryLineGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SpeedDialGroup.Fields.DirectoryLineGUID, False), "=", directoryLineGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" )")
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
@@ -534,7 +534,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SwitchFeature.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SwitchFeature.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -543,7 +543,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SwitchFeature.Fields.GUID, False), "=", switchFeatureGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SwitchFeature.Fields.GUID, False), "=", switchFeatureGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -555,7 +555,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SwitchFeature.Fields.FeatureName, False), "=", featureName, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SwitchFeature.Fields.Feature_Name, False), "=", featureName, DbType.String)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -571,7 +571,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(SwitchFeatureCode.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SwitchFeatureCode.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 

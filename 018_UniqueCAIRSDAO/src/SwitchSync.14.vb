@@ -97,7 +97,7 @@ Partial Public Class SwitchSync
 
         builder.AddRawSQLText("SELECT * From " & rec.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchHuntGroup.Fields.HuntGroupName), "=", huntGroupName, DbType.String)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name), "=", huntGroupName, DbType.String)
         builder.AddRawSQLText(" AND (")
         builder.AddSQLExpression(rec.Fn(Schema.SwitchHuntGroup.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
         builder.AddRawSQLText(" )")
@@ -233,7 +233,7 @@ Partial Public Class SwitchSync
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(rec.Fn(Schema.SwitchReports.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
         builder.AddRawSQLText(" AND (")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports.Fields.ReportName), "=", reportName, DbType.String)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports.Fields.Report_Name), "=", reportName, DbType.String)
         builder.AddRawSQLText(" )")
 
         Return builder.BuildDbCommand(True)
@@ -434,7 +434,7 @@ Partial Public Class SwitchSync
         builder.AddSQLExpression(rec.Fn(Schema.SwitchSync_EWSD_Port.Fields.UsedForReporting), _
                                  "=", False, DbType.Boolean)
         builder.AddRawSQLText(" )")
-        builder.AddRawSQLText(" ORDER BY " & rec.Fn(Schema.SwitchSync_EWSD_Port.Fields.PortName))
+        builder.AddRawSQLText(" ORDER BY " & rec.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name))
 
         Return builder.BuildDbCommand(True)
     End Function

@@ -40,7 +40,7 @@ Partial Public Class SwitchSync
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(" )")
 			' Rows come back grouped by port, with buttons in order within each port.
-			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.PortName, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False))
+			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False))
 
 		Else
 			' Each action gets two branches here: one with Sent = False and one with Sent IS
@@ -87,7 +87,7 @@ Partial Public Class SwitchSync
 			commandBuilder.AddRawSQLText(") AND ")
 			commandBuilder.AddRawSQLText(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False))
 			commandBuilder.AddRawSQLText(" IS NULL")
-			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.PortName, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False))
+			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False))
 		End If
 
 		Return commandBuilder.BuildDbCommand(True)
@@ -104,7 +104,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddRawSQLText(" WHERE ")
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.PortName, False), "=", portName, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name, False), "=", portName, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.iStatus, False), "=", status, DbType.Byte)
@@ -163,7 +163,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddRawSQLText(" WHERE ")
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.PortName, False), "=", portName, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name, False), "=", portName, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False), "=", buttonNumber, DbType.String)
@@ -205,12 +205,12 @@ Partial Public Class SwitchSync
 	End Function
 
 	Private Function GetSwitchSyncLog_EWSD_GUIDCommand(ByVal doHelper As DAOHelper, ByVal switchSyncLogGUID As Guid) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncLogGUID, False), "=", switchSyncLogGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncLogGUID, False), "=", switchSyncLogGUID, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -219,13 +219,13 @@ Partial Public Class SwitchSync
 	''' this is called.
 	''' </summary>
 	Private Function GetSwitchSyncLog_EWSD_SwitchGUID_SyncTypeCommand(ByVal doHelper As DAOHelper) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch, False), "=", m_SwitchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", m_SwitchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncType, False), "=", m_SyncType, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", m_SyncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -234,12 +234,12 @@ Partial Public Class SwitchSync
 	''' Gets every log row tied to one request. More than one row can come back.
 	''' </summary>
 	Private Function GetSwitchSyncLog_EWSD_RequestGUIDCommand(ByVal doHelper As DAOHelper, ByVal requestGUID As Guid) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Request, False), "=", requestGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Request, False), "=", requestGUID, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -248,20 +248,20 @@ Partial Public Class SwitchSync
 	''' Inprogress or Resync.
 	''' </summary>
 	Private Function GetSyncRequestsSwitchSyncLog_EWSDCommand(ByVal doHelper As DAOHelper) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddRawSQLText(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
 		commandBuilder.AddRawSQLText(" IS NULL")
 		commandBuilder.AddRawSQLText(" or (")
 		' The enum is converted to Byte so that the parameter matches the DbType.Byte column
 		' compare.
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False), "=", CType(dsSyncLogResult.Inprogress, Byte), DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False), "=", CType(dsSyncLogResult.Inprogress, Byte), DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" or (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False), "=", CType(dsSyncLogResult.Resync, Byte), DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False), "=", CType(dsSyncLogResult.Resync, Byte), DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -271,12 +271,12 @@ Partial Public Class SwitchSync
 	''' Guid.Empty.
 	''' </summary>
 	Private Function GetSwitchSyncLog_EWSDCommand(ByVal doHelper As DAOHelper) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Request, False), "=", m_RequestID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Request, False), "=", m_RequestID, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 
 	End Function
@@ -286,19 +286,19 @@ Partial Public Class SwitchSync
 	''' included, newest TranTime first.
 	''' </summary>
 	Private Function GetCountSwitchSyncLog_EWSDCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal syncType As Byte) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
 		commandBuilder.AddRawSQLText(" IS NOT NULL )")
-		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(SwitchSyncLog_EWSD.Fields.TranTime, False) & " DESC")
+		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime, False) & " DESC")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -307,38 +307,38 @@ Partial Public Class SwitchSync
 	''' repeats the switch and type tests. Dropping them would pull in other switches' requests.
 	''' </summary>
 	Private Function GetCurrentRequestFromSwitchSyncLog_EWSD_DAOCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal syncType As Byte) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
 		' The OR after IS NULL sits outside the parentheses. Precedence still holds, because
 		' each AND chain groups before the OR.
 		commandBuilder.AddRawSQLText(" IS NULL) OR ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
 		commandBuilder.AddRawSQLText(" = ")
 		' CStr on an enum gives its numeric value. The result code is therefore written into
 		' the SQL text as a literal, not sent as a parameter. Renumbering the enum changes the
 		' query text.
 		commandBuilder.AddRawSQLText(CStr(CAIRS.Common.Schema.dsSyncLogResult.Inprogress))
 		commandBuilder.AddRawSQLText(") OR ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
 		commandBuilder.AddRawSQLText(" = ")
 		commandBuilder.AddRawSQLText(CStr(CAIRS.Common.Schema.dsSyncLogResult.Resync))
 		commandBuilder.AddRawSQLText(")")
@@ -350,7 +350,7 @@ Partial Public Class SwitchSync
 	''' column of the sync log.
 	''' </summary>
 	Private Function GetSwitchSyncLog_EWSDBlankCommand(ByVal doHelper As DAOHelper) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
@@ -365,12 +365,12 @@ Partial Public Class SwitchSync
 	''' before its older ones.
 	''' </summary>
 	Private Function GetDeleteDate_SwitchSyncLog_EWSDCommand(ByVal doHelper As DAOHelper) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddRawSQLText(schema.Fn(SwitchSyncLog_EWSD.Fields.TranTime, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime, False))
 		commandBuilder.AddRawSQLText(" IS NOT NULL")
 		' These ORDER BY terms use the Fields enum member names as column text, not schema.Fn.
 		' The member names must stay equal to the column names.
@@ -386,14 +386,14 @@ Partial Public Class SwitchSync
 	''' switch and type come back, newest first.
 	''' </summary>
 	Private Function GetSwitchSyncLog_EWSDSwitchGUID_SyncTypeCommand(ByVal doHelper As DAOHelper, ByVal switchGUID As Guid, ByVal syncType As Byte) As DbCommand
-		Dim schema As New SwitchSyncLog_EWSD
+		Dim schema As New Common.Schema.SwitchSyncLog_EWSD
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" ORDER BY " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime.ToString & " DESC")
 		Return commandBuilder.BuildDbCommand(True)

@@ -48,7 +48,7 @@ Partial Public Class SwitchSync
 
         ' The setting name goes in through AddSQLExpression with DbType.String rather than
         ' being concatenated into the SQL text.
-        ocb.AddSQLExpression(tblSystemSettings.Fn(Schema.SystemSettings.Fields.SettingName, False), "=", settingName, DbType.String)
+        ocb.AddSQLExpression(tblSystemSettings.Fn(Schema.SystemSettings.Fields.Setting_Name, False), "=", settingName, DbType.String)
 
         command = ocb.BuildDbCommand(True)
 
@@ -150,7 +150,7 @@ Partial Public Class SwitchSync
         ocb = New DAOHelper.DAOCommandBuilder(doHelper)
         ocb.AddRawSQLText("SELECT * From " & tblNumberPlanBySwitch.ViewName)
         ocb.AddRawSQLText(" WHERE ")
-        ocb.AddSQLExpression(tblNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.NumberPlanListingGUID, False), "=", numberPlanListingGUID, DbType.Guid)
+        ocb.AddSQLExpression(tblNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.GUID, False), "=", numberPlanListingGUID, DbType.Guid)
 
         command = ocb.BuildDbCommand(True)
 
@@ -220,7 +220,7 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" AND (")
         ' SetCategory is already a Byte; the parameter is typed DbType.Byte to match the
         ' column, so category values range from 0 to 255.
-        ocb.AddSQLExpression(tblSetTypesInSetTemplate.Fn(Schema.View.SetTypesInSetTemplate.Fields.SetCategory), "=", CByte(SetCategory), DbType.Byte)
+        ocb.AddSQLExpression(tblSetTypesInSetTemplate.Fn(Schema.View.SetTypesInSetTemplate.Fields.Set_Category), "=", CByte(SetCategory), DbType.Byte)
         ocb.AddRawSQLText(" )")
 
         command = ocb.BuildDbCommand(True)
@@ -270,9 +270,9 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" WHERE ")
         ' SwitchType is sent as Int16. Values outside -32768..32767 cannot reach this method,
         ' because the parameter type already limits them.
-        ocb.AddSQLExpression(tblFkmFeatureManufacturer.Fn(Schema.View.FkmFeatureManufacturer.Fields.SwitchType), "=", SwitchType, DbType.Int16)
+        ocb.AddSQLExpression(tblFkmFeatureManufacturer.Fn(Schema.View.FkmFeatureManufacturer.Fields.Switch_Type), "=", SwitchType, DbType.Int16)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblFkmFeatureManufacturer.Fn(Schema.View.FkmFeatureManufacturer.Fields.ManufacturerFeatureName), "=", ManufacturerFeatureName, DbType.String)
+        ocb.AddSQLExpression(tblFkmFeatureManufacturer.Fn(Schema.View.FkmFeatureManufacturer.Fields.Manufacturer_Feature_Name), "=", ManufacturerFeatureName, DbType.String)
         ocb.AddRawSQLText(")")
 
         command = ocb.BuildDbCommand(True)
@@ -399,12 +399,12 @@ Partial Public Class SwitchSync
         ' The order of the ORDER BY keys is significant: PortName is the primary sort and
         ' DeviceCategory the last tiebreaker. Reordering these lines changes how rows are
         ' grouped.
-        ocb.AddRawSQLText(" ORDER BY " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName))
+        ocb.AddRawSQLText(" ORDER BY " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name))
         ' Each further sort key is prefixed with ", " because the first key was introduced by
         ' " ORDER BY ".
-        ocb.AddRawSQLText(", " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber))
+        ocb.AddRawSQLText(", " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number))
         ocb.AddRawSQLText(", " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.CardType))
-        ocb.AddRawSQLText(", " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonNumber))
+        ocb.AddRawSQLText(", " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Button_Number))
         ocb.AddRawSQLText(", " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DeviceCategory))
 
         command = ocb.BuildDbCommand(True)
@@ -423,7 +423,7 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" WHERE ")
         ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber), "=", directoryNumber, DbType.String)
+        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number), "=", directoryNumber, DbType.String)
         ocb.AddRawSQLText(" )")
         ' In Visual Basic, comparing with "" is also true when portName is Nothing, so both
         ' empty and missing port names take this branch. In SQL an equality test against NULL
@@ -432,11 +432,11 @@ Partial Public Class SwitchSync
             ocb.AddRawSQLText(" AND (")
             ' The column name is concatenated into the SQL text here and no parameter is
             ' added; only the schema-provided column name is written.
-            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName) & " IS NULL ")
+            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name) & " IS NULL ")
             ocb.AddRawSQLText(")")
         Else
             ocb.AddRawSQLText(" AND (")
-            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName), "=", portName, DbType.String)
+            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name), "=", portName, DbType.String)
             ocb.AddRawSQLText(" )")
 
         End If
@@ -460,11 +460,11 @@ Partial Public Class SwitchSync
         ' whose PortName is NULL.
         If portName = "" Then
             ocb.AddRawSQLText(" AND (")
-            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName) & " IS NULL ")
+            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name) & " IS NULL ")
             ocb.AddRawSQLText(")")
         Else
             ocb.AddRawSQLText(" AND (")
-            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName), "=", portName, DbType.String)
+            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name), "=", portName, DbType.String)
             ocb.AddRawSQLText(")")
         End If
         command = ocb.BuildDbCommand(True)
@@ -486,7 +486,7 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" WHERE ")
         ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber), "=", directoryNumber, DbType.String)
+        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number), "=", directoryNumber, DbType.String)
         ocb.AddRawSQLText(")")
 
         command = ocb.BuildDbCommand(True)
@@ -509,19 +509,19 @@ Partial Public Class SwitchSync
         'empty port name sets will have a zero-length port name
         If portName = "" Then
             ocb.AddRawSQLText(" AND (")
-            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName) & " IS NULL ")
+            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name) & " IS NULL ")
             ocb.AddRawSQLText(")")
         Else
             ocb.AddRawSQLText(" AND (")
-            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName), "=", portName, DbType.String)
+            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name), "=", portName, DbType.String)
             ocb.AddRawSQLText(")")
         End If
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber), "=", directoryNumber, DbType.String)
+        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number), "=", directoryNumber, DbType.String)
         ocb.AddRawSQLText(")")
         ocb.AddRawSQLText(" AND (")
         ' buttonNumber is a Byte, so only buttons 0 to 255 can be requested.
-        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonNumber), "=", buttonNumber, DbType.Byte)
+        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Button_Number), "=", buttonNumber, DbType.Byte)
         ocb.AddRawSQLText(")")
         ocb.AddRawSQLText(" AND (")
         ' cardType is sent as Int32 and must match the view's CardType exactly.
@@ -550,7 +550,7 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" WHERE ")
         ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SetGUID), "=", setGUID, DbType.Guid)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonNumber), "=", buttonNumber, DbType.Byte)
+        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Button_Number), "=", buttonNumber, DbType.Byte)
         ocb.AddRawSQLText(")")
         ocb.AddRawSQLText(" ORDER BY " & tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DeviceCategory))
 
@@ -574,15 +574,15 @@ Partial Public Class SwitchSync
         'empty port name sets will have a zero-length port name
         If portName = "" Then
             ocb.AddRawSQLText(" AND (")
-            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName) & " IS NULL ")
+            ocb.AddRawSQLText(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name) & " IS NULL ")
             ocb.AddRawSQLText(")")
         Else
             ocb.AddRawSQLText(" AND (")
-            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortName), "=", portName, DbType.String)
+            ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Port_Name), "=", portName, DbType.String)
             ocb.AddRawSQLText(")")
         End If
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonNumber), "=", buttonNumber, DbType.Byte)
+        ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Button_Number), "=", buttonNumber, DbType.Byte)
         ocb.AddRawSQLText(")")
         ocb.AddRawSQLText(" AND (")
         ocb.AddSQLExpression(tblSwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.CardType), "=", cardType, DbType.Int32)
@@ -661,7 +661,7 @@ Partial Public Class SwitchSync
 
         ' The ORDER BY must follow the WHERE condition. Any further filter belongs above this
         ' line.
-        ocb.AddRawSQLText(" ORDER BY " & tblCairsFeatureList.Fn(Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerFeatureName))
+        ocb.AddRawSQLText(" ORDER BY " & tblCairsFeatureList.Fn(Schema.View.SwitchSyncKeyFeatureList.Fields.Manufacturer_Feature_Name))
 
         command = ocb.BuildDbCommand(True)
 

@@ -56,7 +56,7 @@ Partial Public Class SwitchSync
         ' The key here is the SetMain GUID, not an assignment key. Every assignment row tied
         ' to that set main is deleted.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim assignmentTable As New Assignment
+        Dim assignmentTable As New Common.Schema.Assignment
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & assignmentTable.TableName)
@@ -65,7 +65,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetMainGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(assignmentTable.Fn(Assignment.Fields.SetMainGUID), "=", setMainGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(assignmentTable.Fn(Common.Schema.Assignment.Fields.SetGUID), "=", setMainGUID, DbType.Guid)
 
         ' A single condition follows WHERE, with no connector. Adding a second one needs an
         ' explicit " AND (" and closing ")", as in the port and pilot member commands.
@@ -164,7 +164,7 @@ Partial Public Class SwitchSync
         ' Deletes the pick-up group row only. Member rows are removed per button by
         ' DeleteCallPickUpGroupMember_SetButtonGUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim callPickUpGroupTable As New CallPickUpGroup
+        Dim callPickUpGroupTable As New Common.Schema.CallPickUpGroup
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & callPickUpGroupTable.TableName)
@@ -173,7 +173,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (CallPickUpGroupGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(callPickUpGroupTable.Fn(CallPickUpGroup.Fields.CallPickUpGroupGUID), "=", callPickUpGroupGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(callPickUpGroupTable.Fn(Common.Schema.CallPickUpGroup.Fields.GUID), "=", callPickUpGroupGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -185,7 +185,7 @@ Partial Public Class SwitchSync
         ' Removes all call pick-up membership rows of the button, whichever group they belong
         ' to. The group row itself stays and is removed by DeleteCallPickUpGroup_GUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim callPickUpGroupMemberTable As New CallPickUpGroupMember
+        Dim callPickUpGroupMemberTable As New Common.Schema.CallPickUpGroupMember
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & callPickUpGroupMemberTable.TableName)
@@ -194,7 +194,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetButtonGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(callPickUpGroupMemberTable.Fn(CallPickUpGroupMember.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(callPickUpGroupMemberTable.Fn(Common.Schema.CallPickUpGroupMember.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -206,7 +206,7 @@ Partial Public Class SwitchSync
         ' Matches on DirectoryLineGUID. Rows in DirectoryLineProperties are removed separately
         ' by DeleteDirectoryLineProperties_GUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim directoryLineTable As New DirectoryLine
+        Dim directoryLineTable As New Common.Schema.DirectoryLine
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & directoryLineTable.TableName)
@@ -215,7 +215,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (DirectoryLineGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(directoryLineTable.Fn(DirectoryLine.Fields.DirectoryLineGUID), "=", directoryLineGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(directoryLineTable.Fn(Common.Schema.DirectoryLine.Fields.GUID), "=", directoryLineGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -227,7 +227,7 @@ Partial Public Class SwitchSync
         ' Matches on SetButtonGUID, so every directory line of that button goes.
         ' DeleteDirectoryLine_GUIDCommand removes a single line by its own GUID.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim directoryLineTable As New DirectoryLine
+        Dim directoryLineTable As New Common.Schema.DirectoryLine
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & directoryLineTable.TableName)
@@ -236,7 +236,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetButtonGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(directoryLineTable.Fn(DirectoryLine.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(directoryLineTable.Fn(Common.Schema.DirectoryLine.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -246,7 +246,7 @@ Partial Public Class SwitchSync
     Private Function DeleteDirectoryLineProperties_GUIDCommand(ByVal doHelper As DAOHelper, ByVal directoryLinePropertiesGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim directoryLinePropertiesTable As New DirectoryLineProperties
+        Dim directoryLinePropertiesTable As New Common.Schema.DirectoryLineProperties
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & directoryLinePropertiesTable.TableName)
@@ -255,7 +255,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (DirectoryLinePropertiesGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(directoryLinePropertiesTable.Fn(DirectoryLineProperties.Fields.DirectoryLinePropertiesGUID), "=", directoryLinePropertiesGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(directoryLinePropertiesTable.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID), "=", directoryLinePropertiesGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -267,7 +267,7 @@ Partial Public Class SwitchSync
         ' Deletes the intercom group row only. Member rows are removed per button by
         ' DeleteIntercomGroupMember_SetButtonGUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim intercomGroupTable As New IntercomGroup
+        Dim intercomGroupTable As New Common.Schema.IntercomGroup
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & intercomGroupTable.TableName)
@@ -276,7 +276,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (IntercomGroupGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(intercomGroupTable.Fn(IntercomGroup.Fields.IntercomGroupGUID), "=", intercomGroupGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(intercomGroupTable.Fn(Common.Schema.IntercomGroup.Fields.GUID), "=", intercomGroupGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -288,7 +288,7 @@ Partial Public Class SwitchSync
         ' Removes all intercom membership rows of the button, whichever group they belong to.
         ' The group row itself is removed by DeleteIntercomGroup_GUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim intercomGroupMemberTable As New IntercomGroupMember
+        Dim intercomGroupMemberTable As New Common.Schema.IntercomGroupMember
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & intercomGroupMemberTable.TableName)
@@ -297,7 +297,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetButtonGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(intercomGroupMemberTable.Fn(IntercomGroupMember.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(intercomGroupMemberTable.Fn(Common.Schema.IntercomGroupMember.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -309,7 +309,7 @@ Partial Public Class SwitchSync
         ' Deletes by FeatureKeyMapGUID. Feature index rows are removed separately by
         ' DeleteFeatureKeyMapFeatIndex_GUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim featureKeyMapTable As New FeatureKeyMap
+        Dim featureKeyMapTable As New Common.Schema.FeatureKeyMap
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & featureKeyMapTable.TableName)
@@ -318,7 +318,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (FeatureKeyMapGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(featureKeyMapTable.Fn(FeatureKeyMap.Fields.FeatureKeyMapGUID), "=", fkmGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(featureKeyMapTable.Fn(Common.Schema.FeatureKeyMap.Fields.GUID), "=", fkmGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -339,7 +339,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (FeatureKeyMapFeatIndexGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(featureKeyMapFeatIndexTable.Fn(FeatureKeyMapFeatIndex.Fields.FeatureKeyMapFeatIndexGUID), "=", fkmFeatGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(featureKeyMapFeatIndexTable.Fn(FeatureKeyMapFeatIndex.Fields.GUID), "=", fkmFeatGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -350,7 +350,7 @@ Partial Public Class SwitchSync
 
         ' Matches on PortGUID, so every port detail row with that port GUID is deleted.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim portDetailTable As New PortDetail
+        Dim portDetailTable As New Common.Schema.PortDetail
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & portDetailTable.TableName)
@@ -359,7 +359,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (PortGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(portDetailTable.Fn(PortDetail.Fields.PortGUID), "=", portGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(portDetailTable.Fn(Common.Schema.PortDetail.Fields.PortGUID), "=", portGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -369,7 +369,7 @@ Partial Public Class SwitchSync
     Private Function DeletePortGroup_GUIDCommand(ByVal doHelper As DAOHelper, ByVal portGroupGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim portGroupTable As New PortGroup
+        Dim portGroupTable As New Common.Schema.PortGroup
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & portGroupTable.TableName)
@@ -378,7 +378,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (PortGroupGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(portGroupTable.Fn(PortGroup.Fields.PortGroupGUID), "=", portGroupGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(portGroupTable.Fn(Common.Schema.PortGroup.Fields.GUID), "=", portGroupGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -388,7 +388,7 @@ Partial Public Class SwitchSync
     Private Function DeleteSetButton_GUIDCommand(ByVal doHelper As DAOHelper, ByVal setButtonGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim setButtonTable As New SetButton
+        Dim setButtonTable As New Common.Schema.SetButton
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & setButtonTable.TableName)
@@ -397,7 +397,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetButtonGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(setButtonTable.Fn(SetButton.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(setButtonTable.Fn(Common.Schema.SetButton.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -409,7 +409,7 @@ Partial Public Class SwitchSync
         ' Matches on SetGUID, so every button of the set is deleted at once. Use
         ' DeleteSetButton_GUIDCommand to remove a single button.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim setButtonTable As New SetButton
+        Dim setButtonTable As New Common.Schema.SetButton
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & setButtonTable.TableName)
@@ -418,7 +418,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(setButtonTable.Fn(SetButton.Fields.SetGUID), "=", setGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(setButtonTable.Fn(Common.Schema.SetButton.Fields.SetGUID), "=", setGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -430,7 +430,7 @@ Partial Public Class SwitchSync
         ' Removes every feature row of the button. The button row itself is removed by
         ' DeleteSetButton_GUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim setButtonFeaturesTable As New SetButtonFeatures
+        Dim setButtonFeaturesTable As New Common.Schema.SetButtonFeatures
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & setButtonFeaturesTable.TableName)
@@ -439,7 +439,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetButtonGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(setButtonFeaturesTable.Fn(SetButtonFeatures.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(setButtonFeaturesTable.Fn(Common.Schema.SetButtonFeatures.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -451,7 +451,7 @@ Partial Public Class SwitchSync
         ' Deletes the SetMain row only. Its assignments are removed by
         ' DeleteAssignment_setGUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim setMainTable As New SetMain
+        Dim setMainTable As New Common.Schema.SetMain
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & setMainTable.TableName)
@@ -460,7 +460,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetMainGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(setMainTable.Fn(SetMain.Fields.SetMainGUID), "=", setMainGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(setMainTable.Fn(Common.Schema.SetMain.Fields.SetMainGUID), "=", setMainGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -510,7 +510,7 @@ Partial Public Class SwitchSync
     Private Function DeleteSwitchRequest_GUIDCommand(ByVal doHelper As DAOHelper, ByVal switchRequestGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim switchRequestTable As New SwitchRequest
+        Dim switchRequestTable As New Common.Schema.SwitchRequest
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & switchRequestTable.TableName)
@@ -519,7 +519,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SwitchRequestGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchRequestTable.Fn(SwitchRequest.Fields.SwitchRequestGUID), "=", switchRequestGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchRequestTable.Fn(Common.Schema.SwitchRequest.Fields.GUID), "=", switchRequestGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -532,7 +532,7 @@ Partial Public Class SwitchSync
         ' whatever switch or log it belongs to. Rows with any other KeepDays value, including
         ' NULL, are left alone.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim switchSyncLogTable As New SwitchSyncLog_EWSD
+        Dim switchSyncLogTable As New Common.Schema.SwitchSyncLog_EWSD
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & switchSyncLogTable.TableName)
@@ -541,7 +541,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (KeepDays = -1)
-        sqlCmdBuilder.AddSQLExpression(switchSyncLogTable.Fn(SwitchSyncLog_EWSD.Fields.KeepDays), "=", -1, DbType.Int32)
+        sqlCmdBuilder.AddSQLExpression(switchSyncLogTable.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.KeepDays), "=", -1, DbType.Int32)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -553,7 +553,7 @@ Partial Public Class SwitchSync
         ' Deletes one EWSD sync log by the SwitchSyncLogClEWSDGUID column. The KeepDays rule
         ' used by DeleteSwitchSyncLog_EWSDTable_OldLogCommand does not apply here.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim switchSyncLogTable As New SwitchSyncLog_EWSD
+        Dim switchSyncLogTable As New Common.Schema.SwitchSyncLog_EWSD
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & switchSyncLogTable.TableName)
@@ -562,7 +562,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SwitchSyncLogClEWSDGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchSyncLogTable.Fn(SwitchSyncLog_EWSD.Fields.SwitchSyncLogClEWSDGUID), "=", switchSyncLogGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchSyncLogTable.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchSyncLogClEWSDGUID), "=", switchSyncLogGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -720,7 +720,7 @@ Partial Public Class SwitchSync
     Private Function DeleteOfficeHuntGroupMember_GUIDCommand(ByVal doHelper As DAOHelper, ByVal officeHuntGroupMemberGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim officeHuntGroupMemberTable As New OfficeHuntGroupMember
+        Dim officeHuntGroupMemberTable As New Common.Schema.OfficeHuntGroupMember
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & officeHuntGroupMemberTable.TableName)
@@ -729,7 +729,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (OfficeHuntGroupMemberGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(officeHuntGroupMemberTable.Fn(OfficeHuntGroupMember.Fields.OfficeHuntGroupMemberGUID), "=", officeHuntGroupMemberGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(officeHuntGroupMemberTable.Fn(Common.Schema.OfficeHuntGroupMember.Fields.GUID), "=", officeHuntGroupMemberGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
     End Function
@@ -738,7 +738,7 @@ Partial Public Class SwitchSync
     Private Function DeleteSpeedDialGroup_GUIDCommand(ByVal doHelper As DAOHelper, ByVal speedDialGroupGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim speedDialGroupTable As New SpeedDialGroup
+        Dim speedDialGroupTable As New Common.Schema.SpeedDialGroup
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & speedDialGroupTable.TableName)
@@ -747,7 +747,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SpeedDialGroupGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(speedDialGroupTable.Fn(SpeedDialGroup.Fields.SpeedDialGroupGUID), "=", speedDialGroupGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(speedDialGroupTable.Fn(Common.Schema.SpeedDialGroup.Fields.GUID), "=", speedDialGroupGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -759,7 +759,7 @@ Partial Public Class SwitchSync
         ' Removes every member of the speed-dial group. The group row is removed by
         ' DeleteSpeedDialGroup_GUIDCommand.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim speedDialGroupMemberTable As New SpeedDialGroupMember
+        Dim speedDialGroupMemberTable As New Common.Schema.SpeedDialGroupMember
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & speedDialGroupMemberTable.TableName)
@@ -768,7 +768,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SpeedDialGroupGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(speedDialGroupMemberTable.Fn(SpeedDialGroupMember.Fields.SpeedDialGroupGUID), "=", speedDialGroupGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(speedDialGroupMemberTable.Fn(Common.Schema.SpeedDialGroupMember.Fields.SpeedDialGroupGUID), "=", speedDialGroupGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
     End Function
@@ -779,7 +779,7 @@ Partial Public Class SwitchSync
         ' Unlike the other hunt-group deletes, this one needs two keys. Passing only the
         ' switch is not supported.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim switchHuntGroupTable As New SwitchHuntGroup
+        Dim switchHuntGroupTable As New Common.Schema.SwitchHuntGroup
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & switchHuntGroupTable.TableName)
@@ -788,14 +788,14 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  (SwitchGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchHuntGroupTable.Fn(SwitchHuntGroup.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchHuntGroupTable.Fn(Common.Schema.SwitchHuntGroup.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
 
         '  AND (PilotMemberGUID = @Guid)
         sqlCmdBuilder.AddRawSQLText(" AND (")
         ' Both conditions must hold. Only hunt-group rows on this switch whose pilot member is
         ' pilotMemberGUID are deleted. The raw " AND (" before and ")" after keep the second
         ' condition grouped.
-        sqlCmdBuilder.AddSQLExpression(switchHuntGroupTable.Fn(SwitchHuntGroup.Fields.PilotMemberGUID), "=", pilotMemberGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchHuntGroupTable.Fn(Common.Schema.SwitchHuntGroup.Fields.PilotMemberGUID), "=", pilotMemberGUID, DbType.Guid)
         sqlCmdBuilder.AddRawSQLText(")")
 
         Return sqlCmdBuilder.BuildDbCommand(True)
@@ -808,7 +808,7 @@ Partial Public Class SwitchSync
         ' Removes every hunt-group member row whose DirectoryHuntGroupGUID matches, across all
         ' switches.
         Dim sqlCmdBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim switchHuntGroupMemberTable As New SwitchHuntGroupMember
+        Dim switchHuntGroupMemberTable As New Common.Schema.SwitchHuntGroupMember
 
         '  DELETE FROM <table>
         sqlCmdBuilder.AddRawSQLText("DELETE FROM " & switchHuntGroupMemberTable.TableName)
@@ -817,7 +817,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  (DirectoryHuntGroupGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchHuntGroupMemberTable.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID), "=", directoryHuntGroupGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchHuntGroupMemberTable.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID), "=", directoryHuntGroupGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 

@@ -15,11 +15,11 @@ Partial Public Class SwitchSync
     Private Function DeleteSwitchHuntGroupMembers_DirectoryLineGUIDCommand(ByVal doHelper As DAOHelper, ByVal directoryLineGUID As System.Guid) As System.Data.Common.DbCommand
 
         Dim dao As New DAOHelper.DAOCommandBuilder(doHelper)
-        Dim t As New SwitchHuntGroupMember
+        Dim t As New Common.Schema.SwitchHuntGroupMember
 
         dao.AddRawSQLText("DELETE FROM " & t.TableName)
         dao.AddRawSQLText(" WHERE ")
-        dao.AddSQLExpression(t.Fn(SwitchHuntGroupMember.Fields.DirectoryLineGUID), "=", directoryLineGUID, DbType.Guid)
+        dao.AddSQLExpression(t.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID), "=", directoryLineGUID, DbType.Guid)
 
         Return dao.BuildDbCommand
 
@@ -33,18 +33,18 @@ Partial Public Class SwitchSync
     Private Function UpdateSyncDetails_SyncStatus_SwitchSyncLogCommand(ByVal doHelper As DAOHelper, ByVal requestGUID As System.Guid, ByVal syncDetails As String, Optional ByVal syncStatus As Global.Unique.DTO.Table.SwitchRequest.ProcessStatus = Global.Unique.DTO.Table.SwitchRequest.ProcessStatus.FinishedSuccessful) As System.Data.Common.DbCommand
         Dim dao As New DAOHelper.DAOCommandBuilder(doHelper)
 
-        Dim t As New SwitchSyncLog_EWSD
+        Dim t As New Common.Schema.SwitchSyncLog_EWSD
 
         dao.AddRawSQLText("UPDATE ")
         dao.AddRawSQLText(t.TableName)
         dao.AddRawSQLText(" SET ")
-        dao.AddSQLExpression(t.Fn(SwitchSyncLog_EWSD.Fields.SyncDetails), "=", syncDetails, DbType.String)
+        dao.AddSQLExpression(t.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncDetails), "=", syncDetails, DbType.String)
         dao.AddRawSQLText(" , ")
         ' The column holds the enum's integer value, so renumbering ProcessStatus changes the
         ' meaning of stored rows.
-        dao.AddSQLExpression(t.Fn(SwitchSyncLog_EWSD.Fields.SyncStatus), "=", CInt(syncStatus), DbType.Int32)
+        dao.AddSQLExpression(t.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus), "=", CInt(syncStatus), DbType.Int32)
         dao.AddRawSQLText(" WHERE ")
-        dao.AddSQLExpression(t.Fn(SwitchSyncLog_EWSD.Fields.RequestGUID), "=", requestGUID, DbType.Guid)
+        dao.AddSQLExpression(t.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.RequestGUID), "=", requestGUID, DbType.Guid)
 
         Return dao.BuildDbCommand
 
@@ -62,7 +62,7 @@ Partial Public Class SwitchSync
         dao.AddRawSQLText("UPDATE ")
         dao.AddRawSQLText(t.TableName)
         dao.AddRawSQLText(" SET ")
-        dao.AddSQLExpression(t.Fn(SwitchSync_EWSD_SetDevice.Fields.Data_Same_), "=", True, DbType.Boolean)
+        dao.AddSQLExpression(t.Fn(SwitchSync_EWSD_SetDevice.Fields.DataSame), "=", True, DbType.Boolean)
         dao.AddRawSQLText(", ")
         dao.AddSQLExpression(t.Fn(SwitchSync_EWSD_SetDevice.Fields.Error_Desc_), "=", "", DbType.String)
         dao.AddRawSQLText(" WHERE ")
@@ -82,10 +82,10 @@ Partial Public Class SwitchSync
         Dim dao As New DAOHelper.DAOCommandBuilder(daoHelper)
 
         dao.AddRawSQLText("UPDATE SetMain SET ")
-        dao.AddRawSQLText("" & SetMain.Fields.SwitchSetTypeGUID.ToString & "=")
-        dao.AddSQLParameter(SetMain.Fields.SwitchSetTypeGUID.ToString, setTypeGUID, DbType.Guid)
-        dao.AddRawSQLText(" WHERE " & SetMain.Fields.SwitchSetTypeGUID.ToString & " IS NULL AND ")
-        dao.AddSQLExpression(SetMain.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid)
+        dao.AddRawSQLText("" & Common.Schema.SetMain.Fields.SwitchSetTypeGUID.ToString & "=")
+        dao.AddSQLParameter(Common.Schema.SetMain.Fields.SwitchSetTypeGUID.ToString, setTypeGUID, DbType.Guid)
+        dao.AddRawSQLText(" WHERE " & Common.Schema.SetMain.Fields.SwitchSetTypeGUID.ToString & " IS NULL AND ")
+        dao.AddSQLExpression(Common.Schema.SetMain.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid)
 
         Dim dbcmd As System.Data.Common.DbCommand = dao.BuildDbCommand
         daoHelper.DB.ExecuteNonQuery(dbcmd)

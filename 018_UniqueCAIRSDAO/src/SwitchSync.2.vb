@@ -52,7 +52,7 @@ Partial Public Class SwitchSync
             ' expected to carry the same name.
             mainGroup.AddItemToSearch(New Utilities.Search.Item(Schema.PortDetail.Fields.SyncTableName.ToString(), "=", (primaryKey), DbType.String, ""))
 
-            Dim portGroupSchema As New PortGroup
+            Dim portGroupSchema As New Common.Schema.PortGroup
             Dim portGroupList As DataTable = GetPortGroup_SwitchGUID(switchGUID)
 
             ' Port details must belong to one of the switch's port groups, so each group GUID is
@@ -144,7 +144,7 @@ Partial Public Class SwitchSync
         DB.AddRawSQLText(" WHERE ")
         ' The key filter keeps real records out of the result; the command is used for the table's
         ' column layout.
-        DB.AddSQLExpression(syncItemSchema.Fn(Schema.SwitchSync_CS2100_Port.Fields.SwitchSync_CS2100_PortGUID), "=", Guid.Empty, DbType.Guid)
+        DB.AddSQLExpression(syncItemSchema.Fn(Schema.SwitchSync_CS2100_Port.Fields.GUID), "=", Guid.Empty, DbType.Guid)
         Return DB.BuildDbCommand
     End Function
 
@@ -178,7 +178,7 @@ Partial Public Class SwitchSync
         Dim syncItemSchema As New Common.Schema.SwitchSync_CS2100_Port
         DB.AddRawSQLText("DELETE FROM " & syncItemSchema.TableName)
         DB.AddRawSQLText(" WHERE ")
-        DB.AddSQLExpression(syncItemSchema.Fn(Schema.SwitchSync_CS2100_Port.Fields.SwitchSync_CS2100_PortGUID), "=", dataSyncPortGUID, DbType.Guid)
+        DB.AddSQLExpression(syncItemSchema.Fn(Schema.SwitchSync_CS2100_Port.Fields.GUID), "=", dataSyncPortGUID, DbType.Guid)
         Return DB.BuildDbCommand
     End Function
 #End Region

@@ -52,23 +52,23 @@ Partial Public Class SwitchSync
 		' Each report type needs its own case; one without a handler throws instead of being
 		' skipped silently.
 		Select Case args.ReportType
-			Case SwitchSyncProject.SwitchSyncAction.PortSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Port
 				PerformPortSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.ConfiguredSetSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Configured_Sets
 				PerformConfiguredSetSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.NumberPlanSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Number_Plan
 				PerformNumberPlanSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.NumberPlanListingSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Number_Plan_Listing
 				PerformNumberPlanListingSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.HuntMemberSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Hunt_Group_Members
 				PerformHuntMemberSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.FeatureKeyMapSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Feature_Key_Maps
 				PerformFeatureKeyMapsSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.SwitchSpeedDialGroupSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Switch_Speed_Dial
 				PerformSwitchSpeedDialGroupSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.SwitchHuntMemberSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Switch_Hunt_Group_Members
 				PerformSwitchHuntMemberSync(args)
-			Case SwitchSyncProject.SwitchSyncAction.CallPickUpGroupSync
+			Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Call_Pick_Up
 				PerformCallPickUpGroupSync(args)
 			Case Else
 				Throw New InvalidOperationException(String.Format("The report type {0} is not implemented", args.ReportType.ToString))
@@ -290,12 +290,12 @@ Partial Public Class SwitchSync
 			' mentions an exception (any case) keep their state. Every other row is set to
 			' RecordState 1, the only state GetRecordsToSync selects. CByte throws if either
 			' state column is DBNull.
-			If CByte(row(SwitchSyncCommonFields.m_SyncState.ToString)) = SwitchSyncProject.SwitchSyncRecordState.Unique Then
-			ElseIf CByte(row(SwitchSyncCommonFields.RecordState.ToString)) = 2 Then
-			ElseIf CByte(row(SwitchSyncCommonFields.RecordState.ToString)) = 3 Then
+			If CByte(row(SwitchSyncCommonFields.m_SyncState.ToString)) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique Then
+			ElseIf CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = 2 Then
+			ElseIf CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = 3 Then
 			ElseIf row(SwitchSyncCommonFields.m_Detail.ToString).ToString.ToUpper.Contains("EXCEPTION") Then
 			Else
-				row(SwitchSyncCommonFields.RecordState.ToString) = 1
+				row(SwitchSyncCommonFields.Record_State.ToString) = 1
 			End If
 		Next
 
@@ -341,7 +341,7 @@ Partial Public Class SwitchSync
 	Private Function DoAutomaticUpdate(ByVal syncProjectGuid As Guid) As Boolean
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
-		DBCommand.AddRawSQLText("SELECT " & SwitchSyncProject.Fields.EnableAutoUpdate.ToString & " FROM SwitchSyncProject WHERE ")
+		DBCommand.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncProject.Fields.EnableAutoUpdate.ToString & " FROM SwitchSyncProject WHERE ")
 		DBCommand.AddSQLExpression("GUID", "=", syncProjectGuid, DbType.Guid)
 		Dim o As Object = MyDAOHelper.DB.ExecuteScalar(DBCommand.BuildDbCommand(True))
 		' A missing project or a NULL column means no automatic update.
@@ -351,19 +351,19 @@ Partial Public Class SwitchSync
 			Return CBool(o)
 		End If
 	End Function
-	Private Function GetComparisonType(ByVal syncProjectGuid As Guid) As SwitchSyncProject.ComparisonType
+	Private Function GetComparisonType(ByVal syncProjectGuid As Guid) As DTO.Table.SwitchSyncProject.ComparisonType
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
-		DBCommand.AddRawSQLText("SELECT " & SwitchSyncProject.Fields.ComparisonType.ToString & " FROM SwitchSyncProject WHERE ")
+		DBCommand.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncProject.Fields.ComparisonType.ToString & " FROM SwitchSyncProject WHERE ")
 		DBCommand.AddSQLExpression("GUID", "=", syncProjectGuid, DbType.Guid)
 		Dim o As Object = MyDAOHelper.DB.ExecuteScalar(DBCommand.BuildDbCommand(True))
 		If o Is DBNull.Value OrElse o Is Nothing Then
 			' A missing project or a NULL value falls back to BiDirectional.
-			Return SwitchSyncProject.ComparisonType.BiDirectional
+			Return DTO.Table.SwitchSyncProject.ComparisonType.Compare_All
 		Else
 			' The stored value goes through CByte, so anything outside 0 to 255 throws before
 			' the enum cast.
-			Return CType(CByte(o), SwitchSyncProject.ComparisonType)
+			Return CType(CByte(o), DTO.Table.SwitchSyncProject.ComparisonType)
 		End If
 	End Function
 
@@ -371,7 +371,7 @@ Partial Public Class SwitchSync
 	''' Loads the records of one project that still wait to be synced, optionally limited by
 	''' their SyncState.
 	''' </summary>
-	Friend Shared Function GetRecordsToSync(ByVal syncProjectGuid As Guid, ByVal tableName As String, Optional ByVal sort As String = "GUID", Optional ByVal recsToSync As SwitchSyncProject.RecordsToSync = SwitchSyncProject.RecordsToSync.AllRecords) As DataTable
+	Friend Shared Function GetRecordsToSync(ByVal syncProjectGuid As Guid, ByVal tableName As String, Optional ByVal sort As String = "GUID", Optional ByVal recsToSync As DTO.Table.SwitchSyncProject.RecordsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.AllRecords) As DataTable
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
 		' tableName and sort go into the SQL as text, not as parameters, so callers must pass
@@ -380,18 +380,18 @@ Partial Public Class SwitchSync
 		' Only rows waiting to sync (RecordState 1) for this project are returned. Rows set to
 		' 2 by SetRecordToInSync or 3 by SetRecordToError drop out, so a rerun does not repeat
 		' them.
-		DBCommand.AddSQLExpression(SwitchSyncCommonFields.RecordState.ToString, "=", 1, DbType.Int32)
+		DBCommand.AddSQLExpression(SwitchSyncCommonFields.Record_State.ToString, "=", 1, DbType.Int32)
 		DBCommand.AddRawSQLText(" AND ")
 		DBCommand.AddSQLExpression(SwitchSyncCommonFields.ParentGUID.ToString, "=", syncProjectGuid, DbType.Guid)
 
 		' AllRecords adds no SyncState filter. UniqueRecordsOnly and NonUniqueRecordsOnly
 		' split the same row set on SyncState = Unique.
-		If recsToSync = Unique.CAIRS.Common.Schema.SwitchSyncProject.RecordsToSync.UniqueRecordsOnly Then
+		If recsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.UniqueRecordsOnly Then
 			DBCommand.AddRawSQLText(" AND ")
-			DBCommand.AddSQLExpression(SwitchSyncCommonFields.m_SyncState.ToString, "=", SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
-		ElseIf recsToSync = Unique.CAIRS.Common.Schema.SwitchSyncProject.RecordsToSync.NonUniqueRecordsOnly Then
+			DBCommand.AddSQLExpression(SwitchSyncCommonFields.m_SyncState.ToString, "=", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
+		ElseIf recsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.NonUniqueRecordsOnly Then
 			DBCommand.AddRawSQLText(" AND ")
-			DBCommand.AddSQLExpression(SwitchSyncCommonFields.m_SyncState.ToString, "<>", SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
+			DBCommand.AddSQLExpression(SwitchSyncCommonFields.m_SyncState.ToString, "<>", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
 		End If
 
 		DBCommand.AddRawSQLText(" ORDER BY " & sort)
@@ -406,10 +406,10 @@ Partial Public Class SwitchSync
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
 		DBCommand.AddRawSQLText("UPDATE " & tableName & " SET ")
-		DBCommand.AddRawSQLText(SwitchSyncCommonFields.RecordState.ToString & "=")
+		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
 		' In sync means RecordState 2 with SyncState reset to 0; the Detail column is left as
 		' it was.
-		DBCommand.AddSQLParameter(SwitchSyncCommonFields.RecordState.ToString, 2, DbType.Int32)
+		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 2, DbType.Int32)
 		DBCommand.AddRawSQLText(",")
 		DBCommand.AddRawSQLText(SwitchSyncCommonFields.m_SyncState.ToString & "=")
 		DBCommand.AddSQLParameter(SwitchSyncCommonFields.m_SyncState.ToString, 0, DbType.Int32)
@@ -423,9 +423,9 @@ Partial Public Class SwitchSync
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
 		DBCommand.AddRawSQLText("UPDATE " & tableName & " SET ")
-		DBCommand.AddRawSQLText(SwitchSyncCommonFields.RecordState.ToString & "=")
+		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
 		' Error means RecordState 3 plus the message in Detail; SyncState is left as it was.
-		DBCommand.AddSQLParameter(SwitchSyncCommonFields.RecordState.ToString, 3, DbType.Int32)
+		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 3, DbType.Int32)
 		DBCommand.AddRawSQLText("," & SwitchSyncCommonFields.m_Detail.ToString & "=")
 		DBCommand.AddSQLParameter(SwitchSyncCommonFields.m_Detail.ToString, errorMessage, DbType.String)
 		DBCommand.AddRawSQLText(" WHERE ")
@@ -442,12 +442,12 @@ Partial Public Class SwitchSync
 
 		Dim _syncProjectGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
 
-		Dim _searchGrp_Root As New Group(SearchOperator.AndOp)
+		Dim _searchGrp_Root As New Group(SearchOperator.[AND])
 		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.fkSwitchSyncEWSD.ToString(), "=", _syncProjectGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
 
 		' Out of sync covers InSync = False and InSync IS NULL, so ports with no result yet
 		' are listed here.
-		Dim _searchGrp_OutSyncLogic As New Group(SearchOperator.OrOp)
+		Dim _searchGrp_OutSyncLogic As New Group(SearchOperator.[OR])
 		_searchGrp_OutSyncLogic.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.InSync.ToString(), "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
 		_searchGrp_OutSyncLogic.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.InSync.ToString(), " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
@@ -473,7 +473,7 @@ Partial Public Class SwitchSync
 
 		Dim _syncProjectGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
 
-		Dim _searchGrp_Root As New Group(SearchOperator.AndOp)
+		Dim _searchGrp_Root As New Group(SearchOperator.[AND])
 		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.fkSwitchSyncEWSD.ToString(), "=", _syncProjectGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
 		' Only InSync = True; ports with a NULL InSync show only in the out-of-sync list.
 		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.InSync.ToString(), "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))

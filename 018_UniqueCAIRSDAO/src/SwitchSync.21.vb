@@ -41,7 +41,7 @@ Public Partial Class SwitchSync
             If dtSwitchSyncLogPort.Rows.Count > 0 Then
                 For Each drSwitchSync As DataRow In dtSwitchSyncLogPort.Rows
 
-                    GetportGroupInDB = CType(drSwitchSync(cairsPortDetail.Fn(Schema.PortGroup.Fields.Name)), String)
+                    GetportGroupInDB = CType(drSwitchSync(cairsPortDetail.Fn(Schema.PortGroup.Fields.Port_Group_Name)), String)
                     ' The group name is matched without regard to case, and the first IMPORT group
                     ' found wins.
                     If UCase(GetportGroupInDB) = "IMPORT" Then
@@ -69,7 +69,7 @@ Public Partial Class SwitchSync
             Dim SwitchType As Byte
             If dtSwitch.Rows.Count > 0 Then
                 Dim drSwitch As DataRow = dtSwitch.Rows(0)
-                SwitchType = CType(drSwitch(cairsSwitch.Fn(Schema.Switch.Fields.SwitchType)), Byte)
+                SwitchType = CType(drSwitch(cairsSwitch.Fn(Schema.Switch.Fields.Switch_Type)), Byte)
             Else
                 ' The message is recorded for the caller before throwing, and the catch below
                 ' keeps it.
@@ -100,8 +100,8 @@ Public Partial Class SwitchSync
 
             If dtcairsPort.Rows.Count > 0 Then
                 For Each drCairsport As DataRow In dtcairsPort.Rows
-                    Dim CairsPort As String = drCairsport(CairsPortsData.Fn(Schema.PortDetail.Fields.Port))
-                    Dim CairsCardType As Byte = drCairsport(CairsPortsData.Fn(Schema.PortDetail.Fields.CardType))
+                    Dim CairsPort As String = drCairsport(CairsPortsData.Fn(Schema.PortDetail.Fields.Port_Name))
+                    Dim CairsCardType As Byte = drCairsport(CairsPortsData.Fn(Schema.PortDetail.Fields.Card_Type))
                     Dim CairsStartType As String = drCairsport(CairsPortsData.Fn(Schema.PortDetail.Fields.StartTypeString))
                     ' With an empty dump, every stored port is written as missing (InDumpFile
                     ' null) and counted.
@@ -127,7 +127,7 @@ Public Partial Class SwitchSync
                             ' True for exact matches.
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = DBNull.Value
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = CairsPort
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType)) = CairsCardType
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = CairsCardType
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = CairsStartType
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
 
@@ -144,7 +144,7 @@ Public Partial Class SwitchSync
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.SwitchGUID)) = m_SwitchGUID
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = DBNull.Value
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = CairsPort
-                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType)) = CairsCardType
+                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = CairsCardType
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = CairsStartType
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
 
@@ -170,13 +170,13 @@ Public Partial Class SwitchSync
                         Dim ReportPortFound As Boolean = False
                         Dim StartTypeFound As Boolean = False
                         Dim filterEQNExpr As String = _
-                                "[" & Schema.PortDetail.Fields.Port.ToString & "]= '" & reportPort.ToString & "'"
+                                "[" & Schema.PortDetail.Fields.Port_Name.ToString & "]= '" & reportPort.ToString & "'"
                         Dim drfiltered As DataRow() = dtcairsPort.Select(filterEQNExpr)
                         If drfiltered.Length > 0 Then
                             ReportPortFound = True
                             ' If several stored rows share a port, only the first returned by
                             ' Select is compared.
-                            Dim CairsCardType As Byte = drfiltered(0)(CairsPortsData.Fn(Schema.PortDetail.Fields.CardType))
+                            Dim CairsCardType As Byte = drfiltered(0)(CairsPortsData.Fn(Schema.PortDetail.Fields.Card_Type))
                             Dim CairsStartType As String = drfiltered(0)(CairsPortsData.Fn(Schema.PortDetail.Fields.StartTypeString))
 
                             If CairsCardType = reportCardtype And CairsStartType = reportStartUp Then
@@ -195,7 +195,7 @@ Public Partial Class SwitchSync
                             ' differs. Only the mismatch is counted.
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = StartTypeFound
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = reportPort
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType)) = reportCardtype
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = reportCardtype
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = reportStartUp
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
                             dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
@@ -209,7 +209,7 @@ Public Partial Class SwitchSync
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.SwitchGUID)) = m_SwitchGUID
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = False
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = reportPort
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType)) = reportCardtype
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = reportCardtype
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = reportStartUp
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
                             dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
@@ -225,7 +225,7 @@ Public Partial Class SwitchSync
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.SwitchGUID)) = m_SwitchGUID
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = False
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = reportPort
-                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType)) = reportCardtype
+                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = reportCardtype
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = reportStartUp
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
                         dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
@@ -273,7 +273,7 @@ Public Partial Class SwitchSync
         Dim drPortGroup As DataRow = dtcairsPortGroup.NewRow()
         drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.GUID)) = groupGuid
         drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.SwitchGUID)) = SwitchGUID
-        drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.Name)) = "IMPORT"
+        drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.Port_Group_Name)) = "IMPORT"
         drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.DisplayName)) = "IMPORT"
         dtcairsPortGroup.Rows.Add(drPortGroup)
 
@@ -301,7 +301,7 @@ Public Partial Class SwitchSync
             Dim cairsPortDetail As Schema.PortGroup = New Schema.PortGroup()
             For Each drSwitchSync As DataRow In dtSwitchSyncLogPort.Rows
 
-                GetportGroupInDB = CType(drSwitchSync(cairsPortDetail.Fn(Schema.PortGroup.Fields.Name)), String)
+                GetportGroupInDB = CType(drSwitchSync(cairsPortDetail.Fn(Schema.PortGroup.Fields.Port_Group_Name)), String)
                 If UCase(GetportGroupInDB) = "IMPORT" Then
                     'need to get teh guid for the assign port form the folder otherwise create it.
                     ImportGroupGuid = CType(drSwitchSync(cairsPortDetail.Fn(Schema.PortGroup.Fields.GUID)), Guid)
@@ -354,7 +354,7 @@ Public Partial Class SwitchSync
         Dim outOfSync As Integer = GetOutOfSyncCount(SwitchGUID, SyncType)
 
         p_modelState.HashTable.Add("OutofSyncCount", outOfSync - 1)
-        p_modelState.HashTable.Add("StatusCode", SwitchRequest.ProcessStatus.Success)
+        p_modelState.HashTable.Add("StatusCode", Common.Schema.SwitchRequest.ProcessStatus.Success)
         p_modelState.HashTable.Add("RequestId", Guid.NewGuid())
 
 
@@ -381,7 +381,7 @@ Public Partial Class SwitchSync
             Do_GetPortGroup(p_modelState)
             Dim portGroupGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
             EWSD_SavePortMultipleRecords(p_modelState, dtSwitchSyncDataPort, SwitchGUID, portGroupGUID)
-            p_modelState.HashTable("StatusCode") = SwitchRequest.ProcessStatus.Success
+            p_modelState.HashTable("StatusCode") = Common.Schema.SwitchRequest.ProcessStatus.Success
             SaveDataSyncLog(p_modelState, SwitchGUID, dtSwitchSyncDataPort.Rows.Count, SyncType)
 
         End If
@@ -423,22 +423,22 @@ Public Partial Class SwitchSync
             ' Exact string comparison by linear scan. The first stored port with the same name is
             ' updated.
             For Each drCairsPorts As DataRow In dtcairsPortDetail.Rows
-                cairsPort = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port)), String)
+                cairsPort = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port_Name)), String)
 
                 If CairsPorts = cairsPort Then
 
                     CairsPortFound = True
-                    drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.CardType)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType))
+                    drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Card_Type)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type))
                     drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartTypeString)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType))
 
-                    Dim cairsPortName As String = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port)), String)
-                    Dim cards As Integer = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.CardType)), Integer)
+                    Dim cairsPortName As String = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port_Name)), String)
+                    Dim cards As Integer = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Card_Type)), Integer)
                     ' The stored number is used as a position in the enum's name list, so card
                     ' type values must run from 0 without gaps. For example, 2 yields the third
                     ' name; a value past the end throws.
                     Dim CardType As String = System.Enum.GetNames(GetType(Schema.PortDetail.CardType)).GetValue(cards).ToString()
                     Dim StartTypeName As String = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartTypeString)), String)
-                    Dim starts As Integer = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartOption)), Integer)
+                    Dim starts As Integer = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Start_Option)), Integer)
                     Dim StartType As String = System.Enum.GetNames(GetType(Schema.PortDetail.StartOption)).GetValue(starts).ToString()
 
                     Dim OverrideStartTypeName As Boolean = CType(drCairsPorts(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.OverridePortDefault)), Boolean)
@@ -446,10 +446,10 @@ Public Partial Class SwitchSync
 
                     ' Log text example: "Port = p, CardType = name, StartTypeString = s,
                     ' StartOption = name, OverridePortDefault = False".
-                    NewValue = Schema.PortDetail.Fields.Port.ToString & " = " & cairsPortName
-                    NewValue = NewValue & ", " & Schema.PortDetail.Fields.CardType.ToString & " = " & CardType
+                    NewValue = Schema.PortDetail.Fields.Port_Name.ToString & " = " & cairsPortName
+                    NewValue = NewValue & ", " & Schema.PortDetail.Fields.Card_Type.ToString & " = " & CardType
                     NewValue = NewValue & ", " & Schema.PortDetail.Fields.StartTypeString.ToString & " = " & StartTypeName
-                    NewValue = NewValue & ", " & Schema.PortDetail.Fields.StartOption.ToString & " = " & StartType
+                    NewValue = NewValue & ", " & Schema.PortDetail.Fields.Start_Option.ToString & " = " & StartType
                     NewValue = NewValue & ", " & Schema.PortDetail.Fields.OverridePortDefault.ToString & " = " & OverrideStartTypeName.ToString
 
                     Exit For
@@ -466,31 +466,31 @@ Public Partial Class SwitchSync
 
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.GUID)) = Guid.NewGuid()
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.PortGroupGUID)) = portGroupGUID
-                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port))
-                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.CardType)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.CardType))
+                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port_Name)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port))
+                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Card_Type)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type))
 
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartTypeString)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType))
 
                 ' New ports start with StartOption Stop and no override of the port default.
-                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartOption)) = Schema.PortDetail.StartOption.Stop
+                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Start_Option)) = Schema.PortDetail.StartOption.Stop
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.OverridePortDefault)) = False
                 dtcairsPortDetail.Rows.Add(drNewPortDetail)
 
 
-                Dim DCPort As String = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port)), String)
-                Dim DCcards As Integer = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.CardType)), Integer)
+                Dim DCPort As String = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port_Name)), String)
+                Dim DCcards As Integer = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Card_Type)), Integer)
                 Dim DCCardType As String = System.Enum.GetNames(GetType(Schema.PortDetail.CardType)).GetValue(DCcards).ToString()
                 Dim DCStartTypeName As String = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartTypeString)), String)
-                Dim DCstarts As Integer = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartOption)), Integer)
+                Dim DCstarts As Integer = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Start_Option)), Integer)
                 Dim DCStartType As String = System.Enum.GetNames(GetType(Schema.PortDetail.StartOption)).GetValue(DCstarts).ToString()
 
                 Dim DCOverrideStartTypeName As Boolean = CType(drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.OverridePortDefault)), Boolean)
 
                 'Log when adding a new port
-                NewValue = Schema.PortDetail.Fields.Port.ToString & " = " & DCPort
-                NewValue = NewValue & ", " & Schema.PortDetail.Fields.CardType.ToString & " = " & DCCardType
+                NewValue = Schema.PortDetail.Fields.Port_Name.ToString & " = " & DCPort
+                NewValue = NewValue & ", " & Schema.PortDetail.Fields.Card_Type.ToString & " = " & DCCardType
                 NewValue = NewValue & ", " & Schema.PortDetail.Fields.StartTypeString.ToString & " = " & DCStartTypeName
-                NewValue = NewValue & ", " & Schema.PortDetail.Fields.StartOption.ToString & " = " & DCStartType
+                NewValue = NewValue & ", " & Schema.PortDetail.Fields.Start_Option.ToString & " = " & DCStartType
                 NewValue = NewValue & ", " & Schema.PortDetail.Fields.OverridePortDefault.ToString & " = " & DCOverrideStartTypeName.ToString
 
             End If
@@ -501,7 +501,7 @@ Public Partial Class SwitchSync
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.SyncType)) = SyncType
             ' The local time of the server is recorded.
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.TimeStamp)) = Now()
-            drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.UserName)) = dtUser.UserName
+            drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.User_Name)) = dtUser.UserName
 
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.NewValue)) = NewValue
             dtSwitchLogData.Rows.Add(drSwitchSyncLogdetail)

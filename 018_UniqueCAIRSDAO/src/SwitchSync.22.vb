@@ -108,11 +108,11 @@ Partial Public Class SwitchSync
 
     Dim sqlOrderBy As String
 
-    Dim completeACLGroup As Group = New Group(SearchOperator.And)
+    Dim completeACLGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.And)
     completeACLGroup.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", guid, DbType.Guid, "", SimpleSqlFunctionType.None))
     ' Out-of-sync means InSync is False or NULL. Either condition is enough, and it is combined
     ' with the switch filter by And.
-    Dim inSync As Group = New Group(SearchOperator.Or)
+    Dim inSync As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.Or)
     inSync.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_Port.Fields.InSync.ToString, "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
     inSync.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_Port.Fields.InSync.ToString, " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
     completeACLGroup.AddGroupToSearch(inSync)
@@ -139,7 +139,7 @@ Partial Public Class SwitchSync
 
     Dim sqlOrderBy As String
 
-    Dim completeACLGroup As Group = New Group(SearchOperator.And)
+    Dim completeACLGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.And)
     completeACLGroup.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", guid, DbType.Guid, "", SimpleSqlFunctionType.None))
     ' Only rows explicitly True are listed. NULL rows appear only in the out-of-sync list.
     completeACLGroup.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.InSync.ToString, "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
@@ -253,7 +253,7 @@ Partial Public Class SwitchSync
                 'If the Record Not own the chart is mean for to Add
                 Guid = System.Guid.NewGuid
                 drSS = dtSS.NewRow
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchSyncEWSDKeyFeatureGUID)) = Guid
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
                 ' InSync stays NULL for rows found only in CAIRS. The out-of-sync list filters
                 ' on False or NULL so that these still show.
@@ -270,7 +270,7 @@ Partial Public Class SwitchSync
               'Add the Record to perform syncronisation
               Guid = System.Guid.NewGuid
               drSS = dtSS.NewRow
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchSyncEWSDKeyFeatureGUID)) = Guid
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = DBNull.Value
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = cairsFeatureKeyMap
@@ -320,7 +320,7 @@ Partial Public Class SwitchSync
                 'The Record is Present in  CAirs But Updated Check it was updated properly now
                 Guid = System.Guid.NewGuid
                 drSS = dtSS.NewRow
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchSyncEWSDKeyFeatureGUID)) = Guid
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = IsupdatedInCairs
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = gpipFeatureKeyMap
@@ -336,7 +336,7 @@ Partial Public Class SwitchSync
                 'The Record is Missing in Cairs Table So Add it to th Sync Table
                 Guid = System.Guid.NewGuid
                 drSS = dtSS.NewRow
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchSyncEWSDKeyFeatureGUID)) = Guid
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = False
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = gpipFeatureKeyMap
@@ -351,7 +351,7 @@ Partial Public Class SwitchSync
               'No Records Exists in the Cairs Database so Add All
               Guid = System.Guid.NewGuid
               drSS = dtSS.NewRow
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchSyncEWSDKeyFeatureGUID)) = Guid
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = False
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = gpipFeatureKeyMap

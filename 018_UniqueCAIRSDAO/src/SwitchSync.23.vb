@@ -35,7 +35,7 @@ Partial Public Class SwitchSync
     dtSW = GetSwitch_GUID(FeatureGUID)
     If dtSW.Rows.Count > 0 Then
       Dim swRow As DataRow = dtSW.Rows(0)
-      switchType = CType(swRow(swSchema.Fn(Schema.Switch.Fields.SwitchType, False)), Byte)
+      switchType = CType(swRow(swSchema.Fn(Schema.Switch.Fields.Switch_Type, False)), Byte)
     End If
     ' The same category value is used for the lookup below and for any new code row, so a later
     ' call finds the rows this call creates.
@@ -82,7 +82,7 @@ Partial Public Class SwitchSync
         switchFeatureCodeGUID = Guid.NewGuid()
         rowSwFeature = dtSwFeature.NewRow()
         rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.FeatureGUID, False)) = switchFeatureCodeGUID
-        rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.FeatureName, False)) = FeatureNo
+        rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.Feature_Name, False)) = FeatureNo
         dtSwFeature.Rows.Add(rowSwFeature)
         ' The feature row is saved before the code row that points at its GUID.
         Me.UpdateSwitchFeatureTable(dtSwFeature)
@@ -138,13 +138,13 @@ Partial Public Class SwitchSync
       '--record.exists
       If dtFKM.Rows.Count > 0 Then
         rowFKM = dtFKM.Rows(0)
-        fkmGUID = CType(rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.FeatureKeyMapGUID, False)), Guid)
+        fkmGUID = CType(rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)), Guid)
       Else
         rowFKM = dtFKM.NewRow()
         '--new record - create GUID
         fkmGUID = Guid.NewGuid()
         '--record the fofkm data and get fkmGUID
-        rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.FeatureKeyMapGUID, False)) = fkmGUID
+        rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)) = fkmGUID
         rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.SwitchGUID, False)) = switchGUID
         rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.KeyPressed, False)) = KeyPressed
         dtFKM.Rows.Add(rowFKM)
@@ -160,7 +160,7 @@ Partial Public Class SwitchSync
       rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID, False)) = fkmGUID
       rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ButtonNum, False)) = ButtonNum
       '-- button type = hard key = default
-      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ButtonType, False)) = 0
+      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.Button_Type, False)) = 0
 
       ' need to set featureGUID of Key feature and FeatureKeymap
       rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.SwitchFeatureCodeGUID, False)) = switchFeatureCodeGUID
@@ -266,7 +266,7 @@ Partial Public Class SwitchSync
     dtSW = GetSwitch_GUID(switchGUID)
     If dtSW.Rows.Count > 0 Then
       Dim swRow As DataRow = dtSW.Rows(0)
-      switchType = CType(swRow(swSchema.Fn(Schema.Switch.Fields.SwitchType, False)), Byte)
+      switchType = CType(swRow(swSchema.Fn(Schema.Switch.Fields.Switch_Type, False)), Byte)
     End If
     Dim fkmCategory As Byte = 4
     ' Rows(0) is read outside the count check, so with no switch row this line throws.
@@ -338,7 +338,7 @@ Partial Public Class SwitchSync
             featureGUID = Guid.NewGuid()
             rowSwFeature = dtSwFT.NewRow()
             rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.FeatureGUID, False)) = featureGUID
-            rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.FeatureName, False)) = fkmManufacturer_FeatureName
+            rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.Feature_Name, False)) = fkmManufacturer_FeatureName
             dtSwFT.Rows.Add(rowSwFeature)
 
             Me.UpdateSwitchFeatureTable(dtSwFT)
@@ -366,11 +366,11 @@ Partial Public Class SwitchSync
         dtFKM = GetFeatureKeyMap_switchGUIDandFKMName(switchGUID, KeyPressed)
         If dtFKM.Rows.Count > 0 Then
           rowFKM = dtFKM.Rows(0)
-          fkmGUID = CType(rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.FeatureKeyMapGUID, False)), Guid)
+          fkmGUID = CType(rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)), Guid)
         Else
           rowFKM = dtFKM.NewRow()
           fkmGUID = Guid.NewGuid()
-          rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.FeatureKeyMapGUID, False)) = fkmGUID
+          rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)) = fkmGUID
           rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.SwitchGUID, False)) = switchGUID
           rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.KeyPressed, False)) = KeyPressed
 
@@ -392,7 +392,7 @@ Partial Public Class SwitchSync
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapFeatureIndexGUID, False)) = Guid.NewGuid()
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID, False)) = fkmGUID
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ButtonNum, False)) = ButtonNumber
-          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ButtonType, False)) = 0
+          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.Button_Type, False)) = 0
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.SwitchFeatureCodeGUID, False)) = featureGUID
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.IsFree, False)) = isFreeOfCharge
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ServiceActive, False)) = IsEditMode
@@ -409,7 +409,7 @@ Partial Public Class SwitchSync
         p_Descr = Schema.View.SwitchSyncKeyFeatureList.Fields.KeyPressed.ToString & " = " & KeyPressed
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonNum.ToString & " = " & CStr(ButtonNumber)
         ' Always logged as a hard key, matching ButtonType 0 on new rows.
-        p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonType.ToString & " = " & (DTO.Table.SetTypeButton.ButtonType.eHard).ToString
+        p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.Button_Type.ToString & " = " & (DTO.Table.SetTypeButton.ButtonType.eHard).ToString
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerFeatureNumber.ToString & " = " & fkmManufacturer_FeatureName
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerItemDescr.ToString & " = " & FeatureNo
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.IsFreeOfCharge.ToString & " = " & isFreeOfCharge.ToString
@@ -422,7 +422,7 @@ Partial Public Class SwitchSync
         rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.LogType, False)) = featureChangeType
         ' Now is local time.
         rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.LogTime, False)) = Now
-        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.UserName, False)) = userDetails.UserName
+        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.User_Name, False)) = userDetails.UserName
         rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.Description, False)) = p_Descr
         dtNewFeatureImportLog.Rows.Add(rowNewFeatureImportLog)
 

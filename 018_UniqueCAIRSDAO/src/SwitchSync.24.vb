@@ -27,8 +27,8 @@ Partial Public Class SwitchSync
         Dim llstFKMGuid As New List(Of Guid)
         Dim ltblSets As DataTable = GetSetList(lSwitchGuid)
         For liIndex As Integer = 0 To ltblSets.Rows.Count - 1
-            Dim lGuidSetType As Guid = ltblSets.Rows(liIndex)(SetMain.Fields.SetTypeGUID.ToString)
-            Dim lGuidSet As Guid = ltblSets.Rows(liIndex)(SetMain.Fields.GUID.ToString)
+            Dim lGuidSetType As Guid = ltblSets.Rows(liIndex)(Common.Schema.SetMain.Fields.SetTypeGUID.ToString)
+            Dim lGuidSet As Guid = ltblSets.Rows(liIndex)(Common.Schema.SetMain.Fields.GUID.ToString)
             ' Features are fetched once per distinct set type and merged into one table. For
             ' example, 40 sets sharing 3 types cause 3 queries.
             If Not llstFKMGuid.Contains(lGuidSetType) Then
@@ -45,14 +45,14 @@ Partial Public Class SwitchSync
                 ' Column 0 is GUID because GetSetList selects GUID first. Reordering that select
                 ' would filter on the set type instead.
                 ltblFBView.RowFilter = "SetMainGUID='" & ltblSets.Rows(liIndex)(0).ToString & "'"
-                Dim lGuidSetType As Guid = ltblSets.Rows(liIndex)(SetMain.Fields.SetTypeGUID.ToString)
+                Dim lGuidSetType As Guid = ltblSets.Rows(liIndex)(Common.Schema.SetMain.Fields.SetTypeGUID.ToString)
                 Dim lGuidSet As Guid = ltblSets.Rows(liIndex)("GUID")
                 Dim ldsSet As DataSet = GetSetRecord(lGuidSet) 'loads the set record to be updated. 
 
                 For liFBIndex As Integer = 0 To ltblFBView.Count - 1
                     'Check 1---- existing FBs subtract matching FKMs
-                    Dim intRow As Integer = CInt(ltblFBView.Item(liFBIndex).Item(SetButton.Fields.Row.ToString))
-                    Dim intColumn As Integer = CInt(ltblFBView.Item(liFBIndex).Item(SetButton.Fields.Column.ToString))
+                    Dim intRow As Integer = CInt(ltblFBView.Item(liFBIndex).Item(Common.Schema.SetButton.Fields.Row.ToString))
+                    Dim intColumn As Integer = CInt(ltblFBView.Item(liFBIndex).Item(Common.Schema.SetButton.Fields.Column.ToString))
                     Dim SearchString As String = String.Format("{0} = '{1}' AND {2} = '{3}' AND {4} = '{5}'", _
                          View.FeatureKeyMapFeaturesDetailed.Fields.SetTypeGUID.ToString, _
                          lGuidSetType.ToString, _
@@ -66,7 +66,7 @@ Partial Public Class SwitchSync
                     ' No feature key map entry at this row and column means the button is extra
                     ' for this set type.
                     If ltblFKMFeatView.Count = 0 Then 'so we have to remove a FB. 
-                        Dim lSetButtonGuid As Guid = ltblFBView.Item(liFBIndex).Item("SetButton" & SetButton.Fields.GUID.ToString)
+                        Dim lSetButtonGuid As Guid = ltblFBView.Item(liFBIndex).Item("SetButton" & Common.Schema.SetButton.Fields.GUID.ToString)
 
                         Dim lrows() As DataRow = ldsSet.Tables("SetButton").Select("GUID='" & lSetButtonGuid.ToString & "'")
                         If lrows.Length > 0 Then
@@ -87,9 +87,9 @@ Partial Public Class SwitchSync
                     Dim intColumn As Integer = CInt(ltblFKMFeatView.Item(i).Item(View.FeatureKeyMapFeaturesDetailed.Fields.Column.ToString))
 
                     Dim SearchString As String = String.Format("{0} = '{1}' AND {2} = '{3}' AND {4} = '{5}'", _
-                                             SetButton.Fields.Row.ToString, _
+                                             Common.Schema.SetButton.Fields.Row.ToString, _
                                              intRow.ToString, _
-                                             SetButton.Fields.Column.ToString, _
+                                             Common.Schema.SetButton.Fields.Column.ToString, _
                                              intColumn.ToString, _
                                              "SetMainGUID", _
                                              lGuidSet.ToString)
@@ -181,7 +181,7 @@ Partial Public Class SwitchSync
         Dim lDbCmd As New DAOHelper.DAOCommandBuilder(lDaoH)
 
         lDbCmd.AddRawSQLText(" SELECT * FROM ConfiguredSetFeatureButtons WHERE ")
-        lDbCmd.AddSQLExpression(SetMain.Fields.SwitchGUID.ToString(), "=", switchGuid, DbType.Guid)
+        lDbCmd.AddSQLExpression(Common.Schema.SetMain.Fields.SwitchGUID.ToString(), "=", switchGuid, DbType.Guid)
         Dim ltblFBs As New DataTable
         ltblFBs.Load(lDaoH.DB.ExecuteReader(lDbCmd.BuildDbCommand(True)))
 
@@ -214,12 +214,12 @@ Partial Public Class SwitchSync
         Dim lDaoH As New DAOHelper(Nothing, Nothing, Nothing)
         Dim lDbCmd As New DAOHelper.DAOCommandBuilder(lDaoH)
 
-        lDbCmd.AddRawSQLText(" SELECT GUID," & SetMain.Fields.SetTypeGUID.ToString & " FROM SetMain WHERE ")
+        lDbCmd.AddRawSQLText(" SELECT GUID," & Common.Schema.SetMain.Fields.SetTypeGUID.ToString & " FROM SetMain WHERE ")
         lDbCmd.AddSQLExpression("SwitchGUID", "=", switchGuid, DbType.Guid)
         lDbCmd.AddRawSQLText(" AND ")
         ' Sets without a set type are excluded, so the Guid casts of SetTypeGUID above never meet
         ' DBNull.
-        lDbCmd.AddSQLExpression(SetMain.Fields.SetTypeGUID.ToString(), " IS NOT ", _
+        lDbCmd.AddSQLExpression(Common.Schema.SetMain.Fields.SetTypeGUID.ToString(), " IS NOT ", _
             DBNull.Value, DbType.Guid)
         Dim ltblSets As New DataTable
         ltblSets.Load(lDaoH.DB.ExecuteReader(lDbCmd.BuildDbCommand(True)))

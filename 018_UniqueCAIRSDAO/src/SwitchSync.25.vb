@@ -102,7 +102,7 @@ Partial Public Class SwitchSync
                     cairsPort = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Port))
                     ' ButtonNumber must hold a value that converts to Byte. DBNull fails here and
                     ' goes to the Catch below.
-                    cairsSetFromSWITCH = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonNumber))
+                    cairsSetFromSWITCH = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Button_Number))
                     'SetGUID
                     Dim cSetDevice = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.SetGUID))
                     ' SetGUID must be a non-null Guid. The direct casts of the other GUID columns
@@ -206,7 +206,7 @@ Partial Public Class SwitchSync
                         newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonLayout)) = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonLayout))
                         newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Number)) = cairs_Number
                         newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.PortCount)) = cairs_PortCount
-                        newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonNumber)) = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonNumber))
+                        newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Button_Number)) = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Button_Number))
                         newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.PageVariant)) = row.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.PageVariant))
                         newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.CairsAssignment)) = ""
 
@@ -359,7 +359,7 @@ Partial Public Class SwitchSync
                                     End If
                                     newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Number)) = cairs_Number
                                     newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.PortCount)) = cairs_PortCount
-                                    newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonNumber)) = setDeviceButtonNumber
+                                    newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Button_Number)) = setDeviceButtonNumber
                                     newRow.Item(dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.PageVariant)) = setPageVariant
 
                                     ' CAIRS-only columns are blanked so a button row never carries
@@ -420,7 +420,7 @@ Partial Public Class SwitchSync
         For Each rMain In dtReturn_Numbers.Rows
             cairsNumber = Trim(ObjectToCStr(rMain.Item(View.SwitchSyncNSetDeviceList.Fields.Number.ToString)))
             ' A null ButtonNumber here cannot convert to Byte and throws.
-            cairsSet = rMain.Item(View.SwitchSyncNSetDeviceList.Fields.ButtonNumber.ToString)
+            cairsSet = rMain.Item(View.SwitchSyncNSetDeviceList.Fields.Button_Number.ToString)
             If cairsSet < 2 Then
 
                 If cairsNumber <> "" Then
@@ -454,7 +454,7 @@ Partial Public Class SwitchSync
 
         'get the port ranges that are non-standard in SWITCH (1-2 or 3-5)
         Dim dtPortNumbers As Data.DataTable = Me.Do_PerformSetDeviceSync_CompareTables_FilterNumbersNOPortSets(dtSwitchSyncNSetDeviceList, optionalParameters, View.SwitchSyncNSetDeviceList.Fields.Port.ToString _
-                                                                                                                    , View.SwitchSyncNSetDeviceList.Fields.ButtonNumber.ToString _
+                                                                                                                    , View.SwitchSyncNSetDeviceList.Fields.Button_Number.ToString _
                                                                                                                     , View.SwitchSyncNSetDeviceList.Fields.Number.ToString _
                                                                                                                     )
 
@@ -479,7 +479,7 @@ Partial Public Class SwitchSync
         ' 1, button rows with other numbers are dropped here. For 3, the CAIRS row is dropped
         ' unless its own ButtonNumber is 3. ToTable returns a new table, so dtclean is not
         ' changed.
-        Dim filter As String = dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.ButtonNumber) & "='" & CStr(buttonNumber) & "'"
+        Dim filter As String = dvc.Fn(View.SwitchSyncNSetDeviceList.Fields.Button_Number) & "='" & CStr(buttonNumber) & "'"
         dvClean.RowFilter = filter
         Return dvClean.ToTable()
     End Function

@@ -28,14 +28,14 @@ Partial Public Class SwitchSync
             Dim FKMap As New FeatureKeyMap
             Dim SetTemplate As New SetTemplate
             'get ual parameters
-            Dim switchGuid As Guid = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.Switch_GUID))
+            Dim switchGuid As Guid = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID))
             Dim directoryNumberGUID As Guid = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.DirectoryNumber_GUID))
             Dim port As String = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.Port))
-            Dim directoryNumber As String = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.DirectoryNumber))
+            Dim directoryNumber As String = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.Directory_Number))
             Dim setDeviceGUID As Guid
             Dim settypeFKMapNames As String = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SETTYPE_FEATUREKEYMAP_NAME))
-            Dim setTypeGUID As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SETTYPE_GUID)))
-            Dim setTemplateGUID As Guid = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SETTEMPLATE_GUID)) 'Sprint 3.7.3
+            Dim setTypeGUID As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SetTypeGUID)))
+            Dim setTemplateGUID As Guid = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SetTemplateGUID)) 'Sprint 3.7.3
             Dim lineClassCodeCode As String = Trim(StringManip.ObjectToCStr(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.LINECLASSCODECODE))))
             Dim sharedDN As Byte = 0
             ' A null SHAREDDN counts as 0, so an EKTS line class with no shared-DN value is
@@ -45,7 +45,7 @@ Partial Public Class SwitchSync
             End If
             Dim directoryNumberIndex As Byte = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.DIRECTORYNUMBERINDEX))
             Dim featureKeyMapName As String = dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.FEATUREKEYMAP_NAME))
-            Dim lineClassCodeGUID As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.LineClassCode_GUID)))
+            Dim lineClassCodeGUID As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.LineClassCodeGUID)))
             Dim originalLccGUID As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.ORIGINAL_LINECLASSCODE_GUID)))
             Dim dialPlanDN_GUID As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.DialPlanDN_GUID)))
             Dim dialPlanDN_GUID2 As Guid = GuidHelper.ObjectToGuid(dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.DIALPLANDN_GUID2)))
@@ -55,28 +55,28 @@ Partial Public Class SwitchSync
             Dim isEktsSDN As Boolean = False
             Dim CAIRS_NumberPlanGUID As Guid
             'get CAIRS_NumberPlanGUID
-            Dim dNumberPlanDbl As New NumberPlanListing
+            Dim dNumberPlanDbl As New Common.Schema.NumberPlanListing
             ' The exact number-plan lookup is tried first, then the switch-wide one. The
             ' fallback reads Rows(0) without a count check, so the number must exist in one of
             ' the two listings.
             Dim dt1 As DataTable = GetNumberPlanListing_SwitchGUID_DirectoryNumber(switchGuid, directoryNumber)
             If dt1.Rows.Count > 0 Then
                 Dim CAIRS_NumberPlanDbl As DataRow = dt1.Rows(0)
-                CAIRS_NumberPlanGUID = CAIRS_NumberPlanDbl.Item(dNumberPlanDbl.Fn(NumberPlanListing.Fields.NumberPlanListing_GUID))
+                CAIRS_NumberPlanGUID = CAIRS_NumberPlanDbl.Item(dNumberPlanDbl.Fn(Common.Schema.NumberPlanListing.Fields.GUID))
             Else
                 dt1 = GetNumberPlanListingBySwitch_SwitchGUID_DirNumber(switchGuid, directoryNumber)
                 Dim CAIRS_NumberPlanDbl As DataRow = dt1.Rows(0)
-                CAIRS_NumberPlanGUID = CAIRS_NumberPlanDbl.Item(dNumberPlanDbl.Fn(NumberPlanListing.Fields.NumberPlanListing_GUID))
+                CAIRS_NumberPlanGUID = CAIRS_NumberPlanDbl.Item(dNumberPlanDbl.Fn(Common.Schema.NumberPlanListing.Fields.GUID))
             End If
             ' This is written back so the directory-line update sees the resolved number-plan
             ' entry.
-            dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.NumberPlanListing_GUID)) = CAIRS_NumberPlanGUID
+            dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.NumberPlanListingGUID)) = CAIRS_NumberPlanGUID
             'get Switch_Name
-            Dim cairsSwitchDbl As New Switch
+            Dim cairsSwitchDbl As New Common.Schema.Switch
             Dim dt2 As DataTable = GetSwitch_GUID(switchGuid)
             ' The switch must exist; its name is only used in error messages.
             Dim switchDbl As DataRow = dt2.Rows(0)
-            Dim switchName As String = switchDbl.Item(cairsSwitchDbl.Fn(Switch.Fields.SwitchName))
+            Dim switchName As String = switchDbl.Item(cairsSwitchDbl.Fn(Common.Schema.Switch.Fields.Switch_Name))
             'Check featureKeyMapName exists on switch
             If featureKeyMapName <> "" Then
                 Dim dt As DataTable = GetFeatureKeyMap_switchGUIDandFKMName(switchGuid, featureKeyMapName)
@@ -88,7 +88,7 @@ Partial Public Class SwitchSync
             If setTypeGUID = Guid.Empty Then setTypeGUID = GetSetTypeFromSetTemplate(setTemplateGUID) 'S3.7.3
             ' isEktsSDN is true only for line class code "EKTS" with SHAREDDN 0 or null, and
             ' it is passed on to the directory-line update.
-            Dim cSetType As New SetType
+            Dim cSetType As New Common.Schema.SetType
             Dim dtSetType As DataTable = GetSetType_GUID(setTypeGUID)
             'check isEktsSDN
             If lineClassCodeCode = "EKTS" And sharedDN = 0 Then isEktsSDN = True
@@ -108,7 +108,7 @@ Partial Public Class SwitchSync
             If originalLccGUID <> Guid.Empty Then CheckSwitchLineClassCode_LccGUID(originalLccGUID, switchName)
             If dtSetType.Rows.Count > 0 Then
                 Dim dSetType As DataRow = dtSetType.Rows(0)
-                Dim numberOfLines As Byte = dSetType.Item(cSetType.Fn(SetType.Fields.NumberOfLines))
+                Dim numberOfLines As Byte = dSetType.Item(cSetType.Fn(Common.Schema.SetType.Fields.NumberOfLines))
                 ' NumberOfLines is a Byte, so this compares against 0; a set type with zero
                 ' lines skips the speed-dial check.
                 If numberOfLines <> Nothing Then
@@ -146,7 +146,7 @@ Partial Public Class SwitchSync
                                         End If
                                     End If
                                     Dim dSDNsNSD2 As DataRow = dtptSDNsNSD.Rows(0)
-                                    Dim lGUID As Guid = dSDNsNSD2.Item(dNumberPlanDbl.Fn(NumberPlanListing.Fields.NumberPlanListing_GUID))
+                                    Dim lGUID As Guid = dSDNsNSD2.Item(dNumberPlanDbl.Fn(Common.Schema.NumberPlanListing.Fields.GUID))
                                     ' A referenced speed-dial number must also be assigned to
                                     ' a directory line, not just listed.
                                     Dim dtpt As DataTable = GetDirectoryLine_NumberPlanListingGUID(lGUID)
@@ -172,27 +172,27 @@ Partial Public Class SwitchSync
                 dt1 = GetNumberPlanListing_SwitchGUID_DirectoryNumber(switchGuid, originalAssignedNumber)
                 If dt1.Rows.Count > 0 Then
                     Dim numberPlanDbl As DataRow = dt1.Rows(0)
-                    cairsNumberPlanGuid = numberPlanDbl.Item(dNumberPlanDbl.Fn(NumberPlanListing.Fields.NumberPlanListing_GUID))
+                    cairsNumberPlanGuid = numberPlanDbl.Item(dNumberPlanDbl.Fn(Common.Schema.NumberPlanListing.Fields.GUID))
                 Else
                     dt1 = GetNumberPlanListingBySwitch_SwitchGUID_DirNumber(switchGuid, originalAssignedNumber)
                     Dim numberPlanDbl As DataRow = dt1.Rows(0)
-                    cairsNumberPlanGuid = numberPlanDbl.Item(dNumberPlanDbl.Fn(NumberPlanListing.Fields.NumberPlanListing_GUID))
+                    cairsNumberPlanGuid = numberPlanDbl.Item(dNumberPlanDbl.Fn(Common.Schema.NumberPlanListing.Fields.GUID))
                 End If
                 dt3 = GetDirectoryLine_NumberPlanListingGUID(cairsNumberPlanGuid)
             End If
-            Dim cairsDirectoryLineDbl As New DirectoryLine
+            Dim cairsDirectoryLineDbl As New Common.Schema.DirectoryLine
             If dt3.Rows.Count > 0 Then
                 ' Only indices above 1 search for an existing set device; otherwise the row's
                 ' SetDevice_GUID is left as supplied.
                 If directoryNumberIndex > 1 Then
                     For Each aarow As DataRow In dt3.Rows
-                        Dim directoryLineGUID As Guid = aarow.Item(cairsDirectoryLineDbl.Fn(DirectoryLine.Fields.DirectoryLine_GUID))
+                        Dim directoryLineGUID As Guid = aarow.Item(cairsDirectoryLineDbl.Fn(Common.Schema.DirectoryLine.Fields.GUID))
                         Dim dtSetDevice As DataTable = GetSwitchSyncNSetDeviceList_DirGUID(directoryLineGUID)
                         If dtSetDevice.Rows.Count > 0 Then
                             ' The first other directory line on this number that already has a
                             ' set-device record supplies the SetDevice_GUID. The row's
                             ' DirectoryLine_GUID must hold a Guid for this cast.
-                            If CType(dRow(.Fn(SwitchSyncNSetDeviceList.Fields.DirectoryLine_GUID)), Guid) <> CType(aarow(cairsDirectoryLineDbl.Fn(DirectoryLine.Fields.DirectoryLine_GUID)), Guid) Then
+                            If CType(dRow(.Fn(SwitchSyncNSetDeviceList.Fields.DirectoryLineGUID)), Guid) <> CType(aarow(cairsDirectoryLineDbl.Fn(Common.Schema.DirectoryLine.Fields.GUID)), Guid) Then
                                 'I had to add this check because when the pilot was run (Nov 2010) and
                                 'one of the nodes was brought to service, its offices were moved to a backup switches.
                                 'then the capability in CAIRS was used as necessary to keep both nodes in sync.
@@ -200,7 +200,7 @@ Partial Public Class SwitchSync
                                 'it occurred when the Set Device already exists, and we try to assign the SDN to a new FKM position.
                                 'as a result this report was displaying an erroneous Set Device_Guid (the new one)
                                 'instead of the order existing one.
-                                setDeviceGUID = GuidHelper.ObjectToGuid(aarow(cairsDirectoryLineDbl.Fn(DirectoryLine.Fields.SetDevice_GUID)), aarow(cairsDirectoryLineDbl.Fn(DirectoryLine.Fields.DirectoryLine_GUID)))
+                                setDeviceGUID = GuidHelper.ObjectToGuid(aarow(cairsDirectoryLineDbl.Fn(Common.Schema.DirectoryLine.Fields.SetDevice_GUID)), aarow(cairsDirectoryLineDbl.Fn(Common.Schema.DirectoryLine.Fields.GUID)))
                                 dRow.Item(.Fn(SwitchSyncNSetDeviceList.Fields.SetDevice_GUID)) = setDeviceGUID
                                 Exit For
                             End If

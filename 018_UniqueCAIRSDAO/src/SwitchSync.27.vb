@@ -25,16 +25,16 @@ Partial Public Class SwitchSync
         ' the values read through GuidHelper or ConvHelper go through a helper first.
         Dim NPListingGUID As Guid = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Number_Guid))
         Dim DevGUID As Guid = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Device_Guid))
-        Dim switchGuid As Guid = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Switch_Guid))
+        Dim switchGuid As Guid = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID))
         Dim DevName As String = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Device_Name))
-        Dim DirNum As String = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.DirectoryNumber))
+        Dim DirNum As String = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Directory_Number))
         Dim SwitchGUID2 As Guid = GuidHelper.ObjectToGuid(drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Switch_Guid2)))
-        Dim SetTypeTemplate As Guid = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.SetType_GUID))
+        Dim SetTypeTemplate As Guid = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.SetTypeGUID))
         Dim SetTypeID As Guid = GetSetTypeFromSetTemplate(SetTypeTemplate)
         Dim ManualInstrument As String = Trim(StringManip.ObjectToCStr(drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.ManualInstruments))))
         ' The column value must fit a Byte, 0 to 255. Anything else fails the conversion with
         ' an OverflowException.
-        Dim ButtonNum As Byte = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.ButtonNumber))
+        Dim ButtonNum As Byte = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.Button_Number))
         Dim SwitchFeatureGroupName As String = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.SwitchFeatureGroupName))
         Dim FeatureKeyTemplateName As String = drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.FeatureKeyMapName))
         Dim AnnexGUID As Guid = GuidHelper.ObjectToGuid(drSetDevice.Item(dsSetDevice.Fn(SwitchSyncNSetDeviceList.Fields.AnnexGUID)))
@@ -90,8 +90,8 @@ Partial Public Class SwitchSync
         End If
 
 
-        Dim nSetMain As New SetMain
-        Dim nSetButton As New SetButton
+        Dim nSetMain As New Common.Schema.SetMain
+        Dim nSetButton As New Common.Schema.SetButton
         Dim ButtonGuid As Guid
         Dim nKeyMap As New Common.Schema.FeatureKeyMap
         Dim FKM_GUID As Guid
@@ -102,11 +102,11 @@ Partial Public Class SwitchSync
         If FeatureKeyTemplateName <> "" Then
             Dim dtFKMaster As DataTable = GetFeatureKeyMap_switchGUIDandFKMName(switchGuid, FeatureKeyTemplateName)
             Dim drFKMaster As DataRow = dtFKMaster.Rows(0)
-            FKM_GUID = drFKMaster.Item(nKeyMap.Fn(Common.Schema.FeatureKeyMap.Fields.FeatureKeyMapGUID))
+            FKM_GUID = drFKMaster.Item(nKeyMap.Fn(Common.Schema.FeatureKeyMap.Fields.GUID))
         End If
 
-        Dim nNumPlist As New DirectoryLine
-        Dim nNumPProp As New DirectoryLineProperties
+        Dim nNumPlist As New Common.Schema.DirectoryLine
+        Dim nNumPProp As New Common.Schema.DirectoryLineProperties
         Dim PropertyGUID As Guid
         Dim AnyButtonNumberMatched As Boolean
         Dim MakeButtonString As Boolean
@@ -116,14 +116,14 @@ Partial Public Class SwitchSync
 
         Dim dtBilledAssignment As DataTable = GetBilledAssignment_Blank()
         Dim drBilledAssign As DataRow
-        Dim nBilledAssignent As New BilledAssignment
+        Dim nBilledAssignent As New Common.Schema.BilledAssignment
         Dim BilledGuid As Guid
         Dim dsSetButtonFeature As DataTable = Nothing
         Dim IsNeedToInvalidateMLHGroupRec = False
         'Starting Point to fix duplicate record or empty record issue.
         If dtDevice.Rows.Count > 0 Then 'existing button 1
             Dim drSetMain As DataRow = dtDevice.Rows(0)
-            SetMainGUID = drSetMain(nSetMain.Fn(SetMain.Fields.SetMain_GUID))
+            SetMainGUID = drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.SetMain_GUID))
             Dim dtSetButton As DataTable = GetSetButton_SetGUID(SetMainGUID)
             Dim createNewButtonRecord = False
             If dtSetButton.Rows.Count > 0 Then
@@ -131,7 +131,7 @@ Partial Public Class SwitchSync
                 ' the first good one, so createNewButtonRecord ends True only when no button
                 ' of the set has a line.
                 For Each drSetButton As DataRow In dtSetButton.Rows
-                    ButtonGuid = drSetButton.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID))
+                    ButtonGuid = drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
                     dtDevNumPlist = GetDirectoryLine_SetButtonGUID(ButtonGuid)
 
                     If dtDevNumPlist.Rows.Count > 0 Then   'check if directoryLine exist which mean that both setbutton and directory line records are good.
@@ -146,11 +146,11 @@ Partial Public Class SwitchSync
             If dtSetButton.Rows.Count = 0 OrElse createNewButtonRecord Then  'create new setbutton record and directory record if set button record is missing or Set Button is bad
                 Dim drSetButton2 As DataRow = dtSetButton.NewRow
                 ButtonGuid = Guid.NewGuid
-                drSetButton2.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID)) = ButtonGuid
-                drSetButton2.Item(nSetButton.Fn(SetButton.Fields.SetMainGUID)) = SetMainGUID
-                drSetButton2.Item(nSetButton.Fn(SetButton.Fields.ButtonNumber)) = ButtonNum
-                drSetButton2.Item(nSetButton.Fn(SetButton.Fields.ButtonType)) = ButtonType.Line
-                drSetButton2.Item(nSetButton.Fn(SetButton.Fields.VMGuid)) = 0
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID)) = ButtonGuid
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetMainGUID)) = SetMainGUID
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNum
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType)) = ButtonType.Line
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.VMGuid)) = 0
                 dtSetButton.Rows.Add(drSetButton2)
                 UpdateSetButtonTable(dtSetButton)
                 Dim dtSetAssignmentTable As DataTable = GetAssignment_SetGUID(SetMainGUID)
@@ -160,8 +160,8 @@ Partial Public Class SwitchSync
                     Dim AssignmentGuid As Guid = Guid.NewGuid
                     Dim nAssignment As New Common.Schema.Assignment
                     Dim dr As DataRow = dtSetAssignmentTable.NewRow
-                    dr.Item(nAssignment.Fn(Common.Schema.Assignment.Fields.Assignment_Guid)) = AssignmentGuid
-                    dr.Item(nAssignment.Fn(Common.Schema.Assignment.Fields.Set_Guid)) = SetMainGUID
+                    dr.Item(nAssignment.Fn(Common.Schema.Assignment.Fields.GUID)) = AssignmentGuid
+                    dr.Item(nAssignment.Fn(Common.Schema.Assignment.Fields.SetGUID)) = SetMainGUID
                     dtSetAssignmentTable.Rows.Add(dr)
                     UpdateAssignmentTable(dtSetAssignmentTable)
                 End If
@@ -174,24 +174,24 @@ Partial Public Class SwitchSync
                     Dim dsNumPProp As DataTable = GetDirectoryLineProperties_Blank()
                     Dim drNumPProp As DataRow = dsNumPProp.NewRow
                     PropertyGUID = Guid.NewGuid
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.DirectoryLineProperties_GUID)) = PropertyGUID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID)) = PropertyGUID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
                     ' The annex triple is written only when AnnexGUID is set, and the unit
                     ' type triple only when TAG is set.
                     If AnnexGUID <> Guid.Empty Then
-                        drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
-                        drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
-                        drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
+                        drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
+                        drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
+                        drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
                     End If
                     If TAG <> Guid.Empty Then
-                        drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
-                        drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
-                        drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
+                        drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
+                        drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
+                        drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
                     End If
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
                     dsNumPProp.Rows.Add(drNumPProp)
                     UpdateDirectoryLinePropertiesTable(dsNumPProp)
 
@@ -205,13 +205,13 @@ Partial Public Class SwitchSync
             ' ButtonNum match, so an unmatched number keeps working on the first button's
             ' GUID.
             Dim drFirstButton As DataRow = dtSetButton.Rows(0)
-            ButtonGuid = drFirstButton.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID))
+            ButtonGuid = drFirstButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
             Dim dbButtonNum As Byte
 
             For Each setButtonRow As DataRow In dtSetButton.Rows   'if existing button has PRIMARY listing
-                dbButtonNum = setButtonRow.Item(nSetButton.Fn(SetButton.Fields.ButtonNumber))
+                dbButtonNum = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber))
                 If ButtonNum = dbButtonNum Then
-                    ButtonGuid = setButtonRow.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID))
+                    ButtonGuid = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
                     Exit For
                 End If
             Next
@@ -221,34 +221,34 @@ Partial Public Class SwitchSync
                 ' This assumes the chosen button already has a directory line. With none,
                 ' Rows(0) throws.
                 Dim dr As DataRow = dtDevNumPlist.Rows(0)
-                PropertyGUID = dr.Item(nNumPlist.Fn(DirectoryLine.Fields.DirectoryLineProperties_GUID))
+                PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineProperties_GUID))
                 Dim dsNumPProp As DataTable = GetDirectoryLineProperties_GUID(PropertyGUID)
                 Dim drNumPProp As DataRow = dsNumPProp.Rows(0)
                 ' Unlike the create paths, which leave these columns as the blank row has
                 ' them, the update writes DBNull when AnnexGUID or TAG is empty. This clears
                 ' what an earlier sync stored.
                 If AnnexGUID = Guid.Empty Then
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.LanguageGUID)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.TAGGUID)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.CustomTextGUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.TAGGUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CustomTextGUID)) = DBNull.Value
                 Else
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
                 End If
 
                 If TAG = Guid.Empty Then
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitType_GUID)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PIMValue)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitTypeText)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitType_GUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PIMValue)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitTypeText)) = DBNull.Value
                 Else
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
                 End If
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
                 UpdateDirectoryLinePropertiesTable(dsNumPProp)
 
                 ' Features and pickup membership are deleted before the conditional re-add. A
@@ -266,7 +266,7 @@ Partial Public Class SwitchSync
                 ' When the set had a feature key map, its higher buttons and the map link are
                 ' removed on a button 0 update. UpdateSetMainTable below then saves the
                 ' cleared link.
-                If drSetMain(nSetMain.Fn(SetMain.Fields.FeatureKeyMap_Guid)) IsNot DBNull.Value Then
+                If drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) IsNot DBNull.Value Then
                     'Delete MHMAP & MLHGROUP Rec...
                     Dim fkMap As New FeatureKeyMap
                     ' This loops backwards because Delete on a row that was added but never
@@ -274,23 +274,23 @@ Partial Public Class SwitchSync
                     ' 0 is always kept; every higher button loses its features and its row.
                     For i As Integer = dtSetButton.Rows.Count - 1 To 0 Step -1
                         Dim drButton As DataRow = dtSetButton.Rows(i)
-                        Dim buttonNumber As Integer = drButton.Item(nSetButton.Fn(SetButton.Fields.ButtonNumber))
+                        Dim buttonNumber As Integer = drButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber))
                         If buttonNumber > 0 Then
-                            Dim buttonGuidToDelete As Guid = drButton.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID))
+                            Dim buttonGuidToDelete As Guid = drButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
                             fkMap.DeleteExistingButtonFeatures(buttonGuidToDelete)
                             drButton.Delete()
                         End If
                     Next
                     UpdateSetButtonTable(dtSetButton)
 
-                    drSetMain(nSetMain.Fn(SetMain.Fields.FeatureKeyMap_Guid)) = DBNull.Value
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = DBNull.Value
                 End If
 
 
                 '_____FeatureKey--->
-                drSetMain.Item(nSetMain.Fn(SetMain.Fields.DeviceGuid)) = cardLKP
-                drSetMain(nSetMain.Fn(SetMain.Fields.ManualInstruments)) = ManualInstrument
-                drSetMain(nSetMain.Fn(SetMain.Fields.IsHybridDigital)) = isHybridDigital
+                drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.DeviceGuid)) = cardLKP
+                drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.ManualInstruments)) = ManualInstrument
+                drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.IsHybridDigital)) = isHybridDigital
                 UpdateSetMainTable(dtDevice)
 
                 '_____FeatureKey<---
@@ -302,32 +302,32 @@ Partial Public Class SwitchSync
                 ' This assumes the chosen button already has a directory line. With none,
                 ' Rows(0) throws.
                 Dim dr As DataRow = dtDevNumPlist.Rows(0)
-                PropertyGUID = dr.Item(nNumPlist.Fn(DirectoryLine.Fields.DirectoryLineProperties_GUID))
+                PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineProperties_GUID))
                 Call SetDeviceDeletePrimaryListingInfo(drSetDevice, dtSetButton, ButtonGuid, PropertyGUID)
                 Dim dsNumPProp As DataTable = GetDirectoryLineProperties_GUID(PropertyGUID)
                 Dim drNumPProp As DataRow = dsNumPProp.Rows(0)
                 If AnnexGUID = Guid.Empty Then
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.LanguageGUID)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.TAGGUID)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.CustomTextGUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.TAGGUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CustomTextGUID)) = DBNull.Value
                 Else
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
                 End If
 
                 If TAG = Guid.Empty Then
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitType_GUID)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PIMValue)) = DBNull.Value
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitTypeText)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitType_GUID)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PIMValue)) = DBNull.Value
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitTypeText)) = DBNull.Value
                 Else
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
                 End If
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
                 UpdateDirectoryLinePropertiesTable(dsNumPProp)
                 If Progammable_Button > "" Then
                     Call SetDeviceAddIntercomGroup(drSetDevice, SetMainGUID)
@@ -355,15 +355,15 @@ Partial Public Class SwitchSync
                 ' FeatureKeyMap_Guid follows the template name: a blank name clears it.
                 ' PhoneModel, in contrast, is overwritten only when a template GUID is given.
                 If FeatureKeyTemplateName = "" Then
-                    drSetMain(nSetMain.Fn(SetMain.Fields.FeatureKeyMap_Guid)) = DBNull.Value
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = DBNull.Value
                 Else
-                    drSetMain(nSetMain.Fn(SetMain.Fields.FeatureKeyMap_Guid)) = FKM_GUID
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = FKM_GUID
                 End If
                 If SetTypeTemplate <> Guid.Empty Then
-                    drSetMain(nSetMain.Fn(SetMain.Fields.PhoneModel)) = SetTypeTemplate
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.PhoneModel)) = SetTypeTemplate
                 End If
-                drSetMain(nSetMain.Fn(SetMain.Fields.ManualInstruments)) = ManualInstrument
-                drSetMain(nSetMain.Fn(SetMain.Fields.DeviceGuid)) = cardLKP
+                drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.ManualInstruments)) = ManualInstrument
+                drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.DeviceGuid)) = cardLKP
                 UpdateSetMainTable(dtDevice)
                 '_____FeatureKey<--
 
@@ -375,9 +375,9 @@ Partial Public Class SwitchSync
                     ' exists and has a directory line. ButtonNumberFound separates "button
                     ' without line" from "no such button", and the two choose between reusing
                     ' ButtonGuid and inserting a new button.
-                    dbButtonNum = setButtonRow.Item(nSetButton.Fn(SetButton.Fields.ButtonNumber))
+                    dbButtonNum = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber))
                     If ButtonNum = dbButtonNum Then
-                        ButtonGuid = setButtonRow.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID))
+                        ButtonGuid = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
                         dtDevNumPlist = GetDirectoryLine_SetButtonGUID(ButtonGuid)
                         If dtDevNumPlist.Rows.Count > 0 Then
                             SetButtonGUID = ButtonGuid
@@ -394,30 +394,30 @@ Partial Public Class SwitchSync
                 If AnyButtonNumberMatched Then
                     dtDevNumPlist = GetDirectoryLine_SetButtonGUID(SetButtonGUID)
                     Dim dr As DataRow = dtDevNumPlist.Rows(0)
-                    Dim NumberPlanGUID As Guid = GuidHelper.ObjectToGuid(dr.Item(nNumPlist.Fn(DirectoryLine.Fields.DeviceGuid)), dr.Item(nNumPlist.Fn(DirectoryLine.Fields.NumberPlanListing_GUID)))
-                    PropertyGUID = dr.Item(nNumPlist.Fn(DirectoryLine.Fields.DirectoryLineProperties_GUID))
+                    Dim NumberPlanGUID As Guid = GuidHelper.ObjectToGuid(dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DeviceGuid)), dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)))
+                    PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineProperties_GUID))
                     ' DeviceGuid is overwritten only when SwitchGUID2 is set. NumberPlanGuid
                     ' is always replaced with the row's listing GUID.
                     If SwitchGUID2 <> Guid.Empty Then
-                        dr.Item(nNumPlist.Fn(DirectoryLine.Fields.DeviceGuid)) = SwitchGUID2
+                        dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DeviceGuid)) = SwitchGUID2
                     End If
-                    dr.Item(nNumPlist.Fn(DirectoryLine.Fields.NumberPlanGuid)) = NPListingGUID  '--22951
+                    dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanGuid)) = NPListingGUID  '--22951
                     UpdateDirectoryLineTable(dtDevNumPlist)
                     Dim dsNumPProp As DataTable = GetDirectoryLineProperties_GUID(PropertyGUID)
                     If dsNumPProp.Rows.Count > 0 Then
-                        dsNumPProp.Rows(0).Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
+                        dsNumPProp.Rows(0).Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
                         UpdateDirectoryLinePropertiesTable(dsNumPProp)
                     End If
                 Else
                     Dim dsNumPProp As DataTable = GetDirectoryLineProperties_Blank()
                     Dim drNumPProp As DataRow = dsNumPProp.NewRow
                     PropertyGUID = Guid.NewGuid
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.DirectoryLineProperties_GUID)) = PropertyGUID
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
-                    drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID)) = PropertyGUID
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
                     dsNumPProp.Rows.Add(drNumPProp)
                     UpdateDirectoryLinePropertiesTable(dsNumPProp)
 
@@ -431,11 +431,11 @@ Partial Public Class SwitchSync
                         dsSetButton = GetSetButton_Blank()
                         Dim drSetButton2 As DataRow = dsSetButton.NewRow
                         ButtonGuid = Guid.NewGuid
-                        drSetButton2.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID)) = ButtonGuid
-                        drSetButton2.Item(nSetButton.Fn(SetButton.Fields.SetMainGUID)) = SetMainGUID
-                        drSetButton2.Item(nSetButton.Fn(SetButton.Fields.ButtonNumber)) = ButtonNum
-                        drSetButton2.Item(nSetButton.Fn(SetButton.Fields.ButtonType)) = ButtonType.Line
-                        drSetButton2.Item(nSetButton.Fn(SetButton.Fields.VMGuid)) = 0
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID)) = ButtonGuid
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetMainGUID)) = SetMainGUID
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNum
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType)) = ButtonType.Line
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.VMGuid)) = 0
                         dsSetButton.Rows.Add(drSetButton2)
                         UpdateSetButtonTable(dsSetButton)
                     End If
@@ -458,38 +458,38 @@ Partial Public Class SwitchSync
             End If
             Dim drSetMain As DataRow = dtDevice.NewRow
             SetMainGUID = Guid.NewGuid
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.SetMain_GUID)) = SetMainGUID
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.SetMainFk)) = switchGuid
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.appt_fk)) = DevGUID
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SetMain_GUID)) = SetMainGUID
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SetMainFk)) = switchGuid
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.appt_fk)) = DevGUID
             If cardLKP <> Guid.Empty Then
-                drSetMain.Item(nSetMain.Fn(SetMain.Fields.DeviceGuid)) = cardLKP
+                drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.DeviceGuid)) = cardLKP
             End If
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.AssignmentPointGuid)) = SetTypeID
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.PhoneModel)) = SetTypeTemplate
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.ManualInstruments)) = ManualInstrument
-            drSetMain.Item(nSetMain.Fn(SetMain.Fields.IsHybridDigital)) = isHybridDigital
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.AssignmentPointGuid)) = SetTypeID
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.PhoneModel)) = SetTypeTemplate
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.ManualInstruments)) = ManualInstrument
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.IsHybridDigital)) = isHybridDigital
             If FeatureKeyTemplateName <> "" Then
-                drSetMain.Item(nSetMain.Fn(SetMain.Fields.FeatureKeyMap_Guid)) = FKM_GUID
+                drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = FKM_GUID
             End If
             dtDevice.Rows.Add(drSetMain)
             drBilledAssign = dtBilledAssignment.NewRow
             ' BilledGuid is assigned only on this create path. Every update path passes
             ' Guid.Empty to the final call.
             BilledGuid = Guid.NewGuid
-            drBilledAssign.Item(nBilledAssignent.Fn(BilledAssignment.Fields.BilledAsignment_GUID)) = BilledGuid
+            drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.BilledAsignment_GUID)) = BilledGuid
             ' The billed DevName column takes the directory number, not the port name.
             ' Effective shares _now with the final call.
-            drBilledAssign.Item(nBilledAssignent.Fn(BilledAssignment.Fields.DevName)) = DirNum
-            drBilledAssign.Item(nBilledAssignent.Fn(BilledAssignment.Fields.Type_GUID)) = Global.Unique.DTO.Table.BilledAssignment.ItemType.SetDevice
-            drBilledAssign.Item(nBilledAssignent.Fn(BilledAssignment.Fields.Effective)) = _now
+            drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.DevName)) = DirNum
+            drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.Type_GUID)) = Global.Unique.DTO.Table.BilledAssignment.ItemType.SetDevice
+            drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.Effective)) = _now
             dtBilledAssignment.Rows.Add(drBilledAssign)
 
             Dim dtAssignment As DataTable = GetAssignment_Blank()
             Dim oAssignment As New Common.Schema.Assignment
             Dim drAssignment As DataRow = dtAssignment.NewRow
             Dim SetAssignmentGuid As Guid = Guid.NewGuid
-            drAssignment.Item(oAssignment.Fn(Common.Schema.Assignment.Fields.Assignment_Guid)) = SetAssignmentGuid
-            drAssignment.Item(oAssignment.Fn(Common.Schema.Assignment.Fields.Set_Guid)) = SetMainGUID
+            drAssignment.Item(oAssignment.Fn(Common.Schema.Assignment.Fields.GUID)) = SetAssignmentGuid
+            drAssignment.Item(oAssignment.Fn(Common.Schema.Assignment.Fields.SetGUID)) = SetMainGUID
             dtAssignment.Rows.Add(drAssignment)
 
             Dim dsNumPProp As DataTable = GetDirectoryLineProperties_Blank()
@@ -497,34 +497,34 @@ Partial Public Class SwitchSync
 
             drNumPProp = dsNumPProp.NewRow
             PropertyGUID = Guid.NewGuid
-            drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.DirectoryLineProperties_GUID)) = PropertyGUID
-            drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
-            drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID)) = PropertyGUID
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
 
             If AnnexGUID <> Guid.Empty Then
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.TAGGUID)) = LanguageID
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CustomTextGUID)) = CustomTextID
             End If
             If TAG <> Guid.Empty Then
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
-                drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitType_GUID)) = TAG
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PIMValue)) = UnitType_GUID
+                drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.UnitTypeText)) = UnitTypeName
             End If
-            drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
-            drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
-            drNumPProp.Item(nNumPProp.Fn(DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
             dsNumPProp.Rows.Add(drNumPProp)
 
 
             Dim dtSetButton As DataTable = GetSetButton_Blank()
             Dim drSetButton As DataRow = dtSetButton.NewRow
             ButtonGuid = Guid.NewGuid
-            drSetButton.Item(nSetButton.Fn(SetButton.Fields.ButtonGUID)) = ButtonGuid
-            drSetButton.Item(nSetButton.Fn(SetButton.Fields.SetMainGUID)) = SetMainGUID
-            drSetButton.Item(nSetButton.Fn(SetButton.Fields.ButtonNumber)) = ButtonNum
-            drSetButton.Item(nSetButton.Fn(SetButton.Fields.ButtonType)) = CByte(0)
-            drSetButton.Item(nSetButton.Fn(SetButton.Fields.VMGuid)) = 0
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID)) = ButtonGuid
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetMainGUID)) = SetMainGUID
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNum
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType)) = CByte(0)
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.VMGuid)) = 0
             dtSetButton.Rows.Add(drSetButton)
 
             'FeatureKey

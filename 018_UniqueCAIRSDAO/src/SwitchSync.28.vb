@@ -79,7 +79,7 @@ Partial Class SwitchSync
         dtDirectoryLine = GetDirectoryLine_SetButtonGUID(setButton_GUID)
         If dtDirectoryLine.Rows.Count > 0 Then
             drDirectoryLine = dtDirectoryLine.Rows(0)
-            Dim directoryLine_GUID As System.Guid = drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_GUID))
+            Dim directoryLine_GUID As System.Guid = drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID))
             directoryLine_DirLinePropsGUID = drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineProps_GUID))
         End If
 
@@ -135,7 +135,7 @@ Partial Class SwitchSync
             'insert a new callPickUpGroup record
             drCallPickUpGroup = dtCallPickUpGroup.NewRow
             callPickUpGroup_GUID = System.Guid.NewGuid
-            drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.CallPickUpGroupGUID)) = callPickUpGroup_GUID
+            drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.GUID)) = callPickUpGroup_GUID
             drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.SwitchGUID)) = Switch_GUID
             drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.GroupName)) = groupNumber
             dtCallPickUpGroup.Rows.Add(drCallPickUpGroup)
@@ -144,7 +144,7 @@ Partial Class SwitchSync
         Else
             'record already exists, use it
             drCallPickUpGroup = dtCallPickUpGroup.Rows(0)
-            callPickUpGroup_GUID = drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.CallPickUpGroupGUID))
+            callPickUpGroup_GUID = drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.GUID))
         End If
         'end of CallPickUpGroup table update
 
@@ -152,7 +152,7 @@ Partial Class SwitchSync
         dtCallPickUpGroupMember = GetCallPickUpGroupMember_Blank()
         drCallPickUpGroupMember = dtCallPickUpGroupMember.NewRow
         callPickUpGroupMember_GUID = System.Guid.NewGuid
-        drCallPickUpGroupMember(callPickUpGroupMember.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupMemberGUID)) = callPickUpGroupMember_GUID
+        drCallPickUpGroupMember(callPickUpGroupMember.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.GUID)) = callPickUpGroupMember_GUID
         drCallPickUpGroupMember(callPickUpGroupMember.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID)) = callPickUpGroup_GUID
         drCallPickUpGroupMember(callPickUpGroupMember.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.SetButtonGUID)) = setButton_GUID
         dtCallPickUpGroupMember.Rows.Add(drCallPickUpGroupMember)
@@ -221,7 +221,7 @@ Partial Class SwitchSync
                 'insert a new intercomGroup record
                 drIntercomGroup = dtIntercomGroup.NewRow
                 intercomGroup_GUID = System.Guid.NewGuid
-                drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.IntercomGroupGUID)) = intercomGroup_GUID
+                drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.GUID)) = intercomGroup_GUID
                 drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.SwitchGUID)) = Switch_GUID
                 drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.GroupName)) = groupNumber
                 dtIntercomGroup.Rows.Add(drIntercomGroup)
@@ -230,7 +230,7 @@ Partial Class SwitchSync
             Else
                 'record already exists, use it
                 drIntercomGroup = dtIntercomGroup.Rows(0)
-                intercomGroup_GUID = drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.IntercomGroupGUID))
+                intercomGroup_GUID = drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.GUID))
             End If
             'end of intercomGroup table update
 
@@ -248,7 +248,7 @@ Partial Class SwitchSync
             dtIntercomGroupMember = GetIntercomGroupMember_Blank()
             drIntercomGroupMember = dtIntercomGroupMember.NewRow
             intercomGroupMember_GUID = System.Guid.NewGuid
-            drIntercomGroupMember(intercomGroupMember.Fn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.IntercomGroupMemberGUID)) = intercomGroupMember_GUID
+            drIntercomGroupMember(intercomGroupMember.Fn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.GUID)) = intercomGroupMember_GUID
             drIntercomGroupMember(intercomGroupMember.Fn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID)) = intercomGroup_GUID
             drIntercomGroupMember(intercomGroupMember.Fn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.SetButtonGUID)) = setButtonRec_GUID
             If userCommentData <> "" Then
@@ -362,11 +362,11 @@ Partial Class SwitchSync
                 dtSwitchFeature = GetSwitchFeature_FeatureName(switchFeatureCode_ManufacturerFeatureName)
                 If dtSwitchFeature.Rows.Count > 0 Then
                     drSwitchFeature = dtSwitchFeature.Rows(0)
-                    switchFeature_GUID = drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.SwitchFeatureGUID))
+                    switchFeature_GUID = drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.GUID))
                 Else
                     drSwitchFeature = dtSwitchFeature.NewRow
                     switchFeature_GUID = System.Guid.NewGuid
-                    drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.SwitchFeatureGUID)) = switchFeature_GUID
+                    drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.GUID)) = switchFeature_GUID
                     drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.Feature)) = switchFeatureCode_ManufacturerFeatureName
                     dtSwitchFeature.Rows.Add(drSwitchFeature)
                     UpdateSwitchFeatureTable(dtSwitchFeature)
@@ -445,7 +445,7 @@ Partial Class SwitchSync
         ' The pilot column is read through GuidHelper and compared with Guid.Empty below to
         ' mean no pilot.
         Dim pilotNumber_GUID As System.Guid = GuidHelper.ObjectToGuid(drCairsSetDevice(svList.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.PilotNumber_DirectoryNumberGUID)))
-        Dim CLID As String = drCairsSetDevice(svList.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber))
+        Dim CLID As String = drCairsSetDevice(svList.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number))
         ' A value that cannot be read as a Byte is stored as 0.
         Dim hideNumberFromCallerID As Byte = ConvHelper.TryByte(drCairsSetDevice(svList.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.HideNumberFromCallerID)), 0)
 
@@ -475,7 +475,7 @@ Partial Class SwitchSync
             dtDirectoryLine = GetDirectoryLine_Blank()
             drDirectoryLine = dtDirectoryLine.NewRow
             directoryLine_GUID = System.Guid.NewGuid
-            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_GUID)) = directoryLine_GUID
+            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID)) = directoryLine_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryNumber_GUID)) = directoryNumber_GUID
             If pilotNumber_GUID <> Guid.Empty Then
                 drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.PilotNumber_DirectoryNumber_GUID)) = pilotNumber_GUID
@@ -483,7 +483,7 @@ Partial Class SwitchSync
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.SetButtonGUID)) = setButton_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineProps_GUID)) = directoryLineProperties_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.HideNumberFromCallerID)) = hideNumberFromCallerID
-            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.InstallDate)) = installDate
+            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.Install_Date)) = installDate
             dtDirectoryLine.Rows.Add(drDirectoryLine)
             UpdateDirectoryLineTable(dtDirectoryLine)
         End If

@@ -73,10 +73,10 @@ Partial Public Class SwitchSync
                             setDeviceImportSingleRow = setDeviceImport.Rows(0)
 
                             numberOfMatchingCairs = Trim(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port)))
-                            numberOfMatchingImport = Trim(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.DirectoryNumber)))
+                            numberOfMatchingImport = Trim(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Directory_Number)))
                             ' CType to Byte throws when the button number is over 255 or not
                             ' numeric, and the row is then skipped by the catch below.
-                            profileImport = CType(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNumber)), Byte)
+                            profileImport = CType(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Button_Number)), Byte)
 
                             ' When the stored number matching differs from the imported port,
                             ' the record is kept only if the button number (profile) is the
@@ -84,22 +84,22 @@ Partial Public Class SwitchSync
                             ' as PortSearchKey.
                             If Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.NumberMatching))) <> numberOfMatchingCairs Then
                                 portKey = Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.NumberMatching)))
-                                profileCairs = CType(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonNumber)), Byte)
+                                profileCairs = CType(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Button_Number)), Byte)
                                 'We should not be matching to this as we have the same number matching as another record with a different profile
                                 If profileCairs <> profileImport Then
                                     Continue For
                                 End If
                             End If
                             'Populate data in CAIRS primary tables with data imported
-                            If Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber))) <> numberOfMatchingImport Then
+                            If Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number))) <> numberOfMatchingImport Then
                                 ' DirectoryExtension keeps the old stored directory number
                                 ' only when it differs from the imported one. Otherwise it
                                 ' stays empty, because it is cleared for every matched row.
-                                DirectoryExtension = Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber)))
+                                DirectoryExtension = Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)))
                             End If
 
                             setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.NumberMatching)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port))
-                            setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.DirectoryNumber))
+                            setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Directory_Number))
 
                             setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.MpNode)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.MpNode))
                             setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonPosition)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonPosition))
@@ -227,7 +227,7 @@ Partial Public Class SwitchSync
         Dim dr4 As System.Data.DataRow
         dt4 = Me.GetNumberPlanListing_GUID(dpGUID)
         dr4 = dt4.Rows(0)
-        dr4(Schema.NumberPlanListing.Fields.NumberType.ToString) = Schema.NumberPlanListing.NumberType.MainNumber
+        dr4(Schema.NumberPlanListing.Fields.Number_Type.ToString) = Schema.NumberPlanListing.NumberType.MainNumber
         Me.UpdateNumberPlanListing(dt4)
         'set last sync guid in switch sync record
         Dim dt3 As System.Data.DataTable

@@ -182,7 +182,7 @@ Partial Public Class SwitchSync : Implements IDAOHandler
       For Each profilePrivilege As ProfilePrivileges In m_UserPrivs.ProfileList
         profileSwitchAssociations = CheckProfileSwitchAssociations(profilePrivilege.ProfileGUID)
         For Each row In profileSwitchAssociations.Rows
-          profileSwitchGUID = row(profileSwitch.Fn(ProfileSwitchAssociation.Fields.Switch_Fk, False))
+          profileSwitchGUID = row(profileSwitch.Fn(ProfileSwitchAssociation.Fields.SwitchGUID, False))
 
           If switchGUID = profileSwitchGUID Then
             checkFlag = True

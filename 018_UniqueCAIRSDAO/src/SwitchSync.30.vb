@@ -60,7 +60,7 @@ Partial Public Class SwitchSync
                     Dim b As Byte = CByte(row(viewSW_setDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.SetType_Int)))
                     ' CByte throws if ButtonNumber is not a whole number from 0 to 255.
                     If b = CByte(ButtonNumber) Then
-                        PortNumber = Trim(ObjectToCStr(row(viewSW_setDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.PortName)), "NULL"))
+                        PortNumber = Trim(ObjectToCStr(row(viewSW_setDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Port_Name)), "NULL"))
                         ' Any port value that trims to the text NULL is treated as having no port,
                         ' the same as a missing one.
                         If PortNumber = "NULL" Then
@@ -185,7 +185,7 @@ Partial Public Class SwitchSync
         Dim p_Corresponding_Not_inSync_SwSetDeviceRow As DataRow = p_Sync_setDevicelist.Rows(0)
         ' This port replaces the input PortName. It picks the populated devices below and is
         ' returned to the caller.
-        PortNumber = p_Corresponding_Not_inSync_SwSetDeviceRow(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.PortName))
+        PortNumber = p_Corresponding_Not_inSync_SwSetDeviceRow(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name))
 
         Dim p_SetMain_Table As DataTable = GetSwitchSync_EWSD_SetDevice_SetMain_Status(setMainGuid, encodeEventStatus.OpenForProcessing)
         Dim p_SetDevice_Table As DataTable = GetSwitchSync_EWSD_SetDevice_SwitchGUID_Port_Status(swGUID, PortNumber, encodeStatusOfSetDevice.Populated)
@@ -226,9 +226,9 @@ Partial Public Class SwitchSync
         Dim result As DataSet
 
 
-        groupWhere = New Search.Group(SearchOperator.sqlAND)
+        groupWhere = New Search.Group(Unique.Utilities.Search.SearchOperator.sqlAND)
         groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", sGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
-        Dim subGroup As New Search.Group(SearchOperator.sqlOR)
+        Dim subGroup As New Search.Group(Unique.Utilities.Search.SearchOperator.sqlOR)
         subGroup.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.InSync.ToString, "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
         ' A NULL InSync counts as out of sync, so a hunt group with no sync state shows here and
         ' not in the in-sync list.
@@ -252,7 +252,7 @@ Partial Public Class SwitchSync
         Dim basicDAO As DAOBase
         Dim result As DataSet
 
-        groupWhere = New Search.Group(SearchOperator.sqlAND)
+        groupWhere = New Search.Group(Unique.Utilities.Search.SearchOperator.sqlAND)
         groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", sGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
         ' Only an explicit True qualifies; rows with NULL InSync are left to the out-of-sync list.
         groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.InSync.ToString, "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))

@@ -95,20 +95,20 @@ Partial Public Class SwitchSync
 
         'Get the member details
         Dim l_swHGMDT As DataTable = GetSwitchHuntGroupMember_GUIDCommand(switchHuntGroupMemberGUID)
-        Dim l_swHGMObj As New SwitchHuntGroupMember
+        Dim l_swHGMObj As New Common.Schema.SwitchHuntGroupMember
 
-        Dim l_DirHuntGroupGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(SwitchHuntGroupMember.Fields.DirHuntGroupGUID)), Guid)
-        Dim l_DirectoryLineGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(SwitchHuntGroupMember.Fields.DirectoryLineGUID)), Guid)
+        Dim l_DirHuntGroupGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)), Guid)
+        Dim l_DirectoryLineGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)), Guid)
         'Note: SwitchHuntGroup.PilotDirHuntGroupMemberGUID = SwitchHuntGroupMember.DirectoryLineGUID (errored coding in db (one guid needed))
         Dim l_SwitchHuntGroupTable As DataTable = GetSwitchHuntGroup_SwitchGUID_DirectoryLineGUID(switchGUID, l_DirectoryLineGUID)
-        Dim l_SwitchHuntGroupObj As New SwitchHuntGroup
+        Dim l_SwitchHuntGroupObj As New Common.Schema.SwitchHuntGroup
 
         'Verify existance of hunt group
         Dim l_HuntGroupExists As Boolean = False
         Dim l_pilotMemberGUID As Guid
         If l_SwitchHuntGroupTable.Rows.Count > 0 Then
             l_HuntGroupExists = True
-            l_pilotMemberGUID = CType(l_SwitchHuntGroupTable.Rows(0).Item(l_SwitchHuntGroupObj.Fn(SwitchHuntGroup.Fields.PilotDirHuntGroupMemberGUID)), Guid)
+            l_pilotMemberGUID = CType(l_SwitchHuntGroupTable.Rows(0).Item(l_SwitchHuntGroupObj.Fn(Common.Schema.SwitchHuntGroup.Fields.PilotDirHuntGroupMemberGUID)), Guid)
         End If
 
         If l_HuntGroupExists Then
@@ -214,7 +214,7 @@ Partial Public Class SwitchSync
 
             ' CType of a DBNull column to String or Integer throws. One null in these columns
             ' aborts the whole batch before anything is saved.
-            l_HuntGroupName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.HuntGroupName)), String)
+            l_HuntGroupName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
             l_LocationNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.LocationNumber)), Integer)
             l_DirNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.MemberDirectoryNumber)), String)
             l_PortName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.EWSDPortName)), String)
@@ -227,7 +227,7 @@ Partial Public Class SwitchSync
                 m_SuccessCount += 1 'add 1
 
                 'lets build import log Detail message
-                importLogDetailMsg = SwitchSync_EWSD_HuntGroup.Fields.HuntGroupName.ToString & " = " & l_HuntGroupName
+                importLogDetailMsg = SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString & " = " & l_HuntGroupName
                 importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString & " = " & l_LocationNumber
                 importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.MemberDirectoryNumber.ToString & " = " & l_DirNumber
                 importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.EWSDPortName.ToString & " = " & l_PortName
@@ -322,7 +322,7 @@ Partial Public Class SwitchSync
         l_Search.AddGroupToSearch(l_group)
 
         ''Setup Default Order
-        Dim l_Order As String = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.HuntGroupName.ToString
+        Dim l_Order As String = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString
         l_Order &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString
 
         Dim l_DataSet As DataSet
@@ -353,7 +353,7 @@ Partial Public Class SwitchSync
         l_Search.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.Imported.ToString, "=", "True", DbType.Boolean))
 
         ''Setup Default Order
-        Dim l_Order As String = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.HuntGroupName.ToString
+        Dim l_Order As String = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString
         l_Order &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString
 
         Dim l_DataSet As DataSet
@@ -469,7 +469,7 @@ Partial Public Class SwitchSync
         'get columns from row (hunt group)
         l_DirHuntGroupMemberGUID = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirHuntGroupGUID)), Guid)
         Dim l_SwitchGUID As Guid = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID)), Guid)
-        Dim l_HuntGroupName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.HuntGroupName)), String)
+        Dim l_HuntGroupName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
         Dim l_HuntGroupPos As Integer = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.LocationNumber)), Integer)
         Dim l_Dn As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.MemberDirectoryNumber)), String)
         Dim l_PortName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.EWSDPortName)), String)
@@ -530,11 +530,11 @@ Partial Public Class SwitchSync
         Dim l_swHGDT As DataTable = GetSwitchHuntGroup_HuntGroupName_SwitchGUID(l_HuntGroupName, l_SwitchGUID)
 
         '-----------------Declare Objects --------------------
-        Dim l_ObjSwithcHuntGroup As New SwitchHuntGroup
+        Dim l_ObjSwithcHuntGroup As New Common.Schema.SwitchHuntGroup
         ' This empty table is replaced by a queried or blank member table before any row is added,
         ' so it never supplies a schema itself.
         Dim l_SwHuntGroupMemberDT As New DataTable
-        Dim l_ObjSwithcHuntGroupMember As New SwitchHuntGroupMember
+        Dim l_ObjSwithcHuntGroupMember As New Common.Schema.SwitchHuntGroupMember
         Dim l_swHGRow As DataRow
         Dim l_SwHGMRow As DataRow
         '----------------------------------------------------
@@ -547,7 +547,7 @@ Partial Public Class SwitchSync
             l_swHGRow = l_swHGDT.Rows(0)
             'PILOT dirhuntgroupGUID
             Dim l_pilotDirHuntGroupGUID As Guid
-            l_pilotDirHuntGroupGUID = CType(l_swHGRow(l_ObjSwithcHuntGroup.Fn(SwitchHuntGroup.Fields.GUID)), Guid)
+            l_pilotDirHuntGroupGUID = CType(l_swHGRow(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.GUID)), Guid)
 
             'get swhuntgroupmember base on the pilots GUID
             l_SwHuntGroupMemberDT = GetSwitchHuntGroupMember_directoryHuntGroupGUID(l_pilotDirHuntGroupGUID)
@@ -555,7 +555,7 @@ Partial Public Class SwitchSync
                 'check if member exists?
                 Dim l_membways As Integer
                 For Each l_SwHGMRow In l_SwHuntGroupMemberDT.Rows
-                    l_membways = CType(l_SwHGMRow(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position)), Integer)
+                    l_membways = CType(l_SwHGMRow(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)), Integer)
                     ' Duplicates are detected by position alone. A second device at an existing
                     ' position is refused even if the device differs.
                     If l_membways = l_HuntGroupPos Then
@@ -572,13 +572,13 @@ Partial Public Class SwitchSync
                 'so add additional member record
                 If l_HuntGroupMemberExists = False Then
                     l_SwHGMRow = l_SwHuntGroupMemberDT.NewRow
-                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
-                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_pilotDirHuntGroupGUID
+                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
+                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_pilotDirHuntGroupGUID
                     ' DirectoryLineGUID holds the set device GUID, the same value written as
                     ' PilotDirHuntGroupMemberGUID on a new header. The pilot lookup in
                     ' AttemptDeleteSwitchHuntGroupMemeber_GUID depends on these two matching.
-                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
-                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
+                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
+                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
                     l_SwHuntGroupMemberDT.Rows.Add(l_SwHGMRow)
                     UpdateSwitchHuntGroupMemberTable(l_SwHuntGroupMemberDT)
                     success = True
@@ -586,10 +586,10 @@ Partial Public Class SwitchSync
             Else
                 ''if ADD NEW member to CAIRS then HuntGroup table when passed members dirhuntgroupGUID should also be passed
                 l_SwHGMRow = l_SwHuntGroupMemberDT.NewRow
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_pilotDirHuntGroupGUID
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_pilotDirHuntGroupGUID
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
                 l_SwHuntGroupMemberDT.Rows.Add(l_SwHGMRow)
                 UpdateSwitchHuntGroupMemberTable(l_SwHuntGroupMemberDT)
                 success = True
@@ -605,13 +605,13 @@ Partial Public Class SwitchSync
                 l_swHGRow = l_swHGDT.NewRow
                 'New swGroupHuntGroup GUID for header
                 Dim l_HuntGroupGUID As Guid = Guid.NewGuid
-                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(SwitchHuntGroup.Fields.GUID)) = l_HuntGroupGUID
+                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.GUID)) = l_HuntGroupGUID
                 'set setDevice dir line for New member with pilot PilotdirHuntGroupMemberGUID in SwithcHuntGroup database
-                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(SwitchHuntGroup.Fields.PilotDirHuntGroupMemberGUID)) = l_setDeviceGUID
-                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(SwitchHuntGroup.Fields.SwitchGUID)) = l_SwitchGUID
-                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(SwitchHuntGroup.Fields.HugGrpName)) = l_HuntGroupName
+                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.PilotDirHuntGroupMemberGUID)) = l_setDeviceGUID
+                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.SwitchGUID)) = l_SwitchGUID
+                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.HugGrpName)) = l_HuntGroupName
                 'Leave CallOverflow column Null
-                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(SwitchHuntGroup.Fields.Imported)) = 1
+                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.Imported)) = 1
 
                 l_swHGDT.Rows.Add(l_swHGRow)
                 ' The header is saved before the member row, so the member's DirHuntGroupGUID
@@ -621,10 +621,10 @@ Partial Public Class SwitchSync
                 'Add Member Record 
                 l_SwHuntGroupMemberDT = GetSwitchHuntGroupMember_Blank()
                 l_SwHGMRow = l_SwHuntGroupMemberDT.NewRow
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_HuntGroupGUID
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_HuntGroupGUID
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
                 l_SwHuntGroupMemberDT.Rows.Add(l_SwHGMRow)
                 UpdateSwitchHuntGroupMemberTable(l_SwHuntGroupMemberDT)
                 success = True

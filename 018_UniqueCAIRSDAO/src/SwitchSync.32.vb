@@ -267,12 +267,12 @@ Partial Public Class SwitchSync
     ''' <remarks></remarks>
     Private Sub Do_DeleteSetAndAllRelatedRecs_ButtonRelatedRecs(ByVal switchGUID As Guid, ByVal directoryLineGUID As Guid, ByVal setButtonGUID As Guid)
 
-        Dim spdialGroupSchemaObj As New SpeedDialGroup
+        Dim spdialGroupSchemaObj As New Common.Schema.SpeedDialGroup
         Dim dtSpeedDialGroup As New DataTable
         Dim dtOfficeHuntGroupMember As New DataTable
         Dim SpeedDialGroupGUID As Guid
         Dim OfficeHuntGroupMemberGUID As Guid
-        Dim switchHuntGroupSchemaObj As New SwitchHuntGroup
+        Dim switchHuntGroupSchemaObj As New Common.Schema.SwitchHuntGroup
         Dim dtSwitchHuntGroup As DataTable
         Dim directoryHuntGroupGUID As Guid
 
@@ -379,7 +379,7 @@ Partial Public Class SwitchSync
 
         Private Function ListDirNumBySwitch(ByVal switchGuid As Guid, ByVal helper As DAOHelper) As Hashtable
             Dim cmd As New DAOHelper.DAOCommandBuilder(helper)
-            cmd.AddRawSQLText("SELECT " & Schema.DirectoryLine.Fields.GUID.ToString & "," & Schema.NumberPlanListing.Fields.DirectoryNumber.ToString & " FROM ")
+            cmd.AddRawSQLText("SELECT " & Schema.DirectoryLine.Fields.GUID.ToString & "," & Schema.NumberPlanListing.Fields.Directory_Number.ToString & " FROM ")
             cmd.AddRawSQLText("DirectoryNumberAssigned WHERE ")
             cmd.AddSQLExpression(Schema.NumberPlanListing.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
             Using reader As IDataReader = helper.DB.ExecuteReader(cmd.BuildDbCommand(True))
@@ -476,7 +476,7 @@ Partial Public Class SwitchSync
 
         Protected Overrides Sub PopulateStatusFieldWithMissingFieldInfo(row As DataRow, originalValue As Object, columnName As String)
             If columnName = Schema.CallPickUpGroupMember.Fields.SetButtonGUID.ToString Then
-                columnName = Schema.NumberPlanListing.Fields.DirectoryNumber.ToString
+                columnName = Schema.NumberPlanListing.Fields.Directory_Number.ToString
                 If row("Status") Is DBNull.Value Then
                     ' E.g. "EXCEPTION: DirectoryNumber 4500 is not assigned for this site and
                     ' switch". Further messages are appended after a ";".
@@ -503,7 +503,7 @@ Partial Public Class SwitchSync
             cmd.AddRawSQLText("SELECT " & Schema.DirectoryLine.Fields.GUID.ToString & " FROM DirectoryNumberAssigned WHERE ")
             cmd.AddSQLExpression(Schema.NumberPlanListing.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Schema.NumberPlanListing.Fields.DirectoryNumber.ToString, "=", number, DbType.String)
+            cmd.AddSQLExpression(Schema.NumberPlanListing.Fields.Directory_Number.ToString, "=", number, DbType.String)
             cmd.AddRawSQLText(" AND ")
             ' Only lines without a set button are considered.
             cmd.AddRawSQLText(Schema.DirectoryLine.Fields.SetButtonGUID.ToString & " IS NULL")

@@ -60,12 +60,12 @@ Partial Public Class SwitchSync
                     Dim newFeatureIndexGroupGUID As System.Guid = System.Guid.NewGuid
                     ' The record is inserted through the FeatureKeyMap.INSERT request under the
                     ' sync user's privileges.
-                    Dim dt As DataTable = Utility.GetDataTableFromSchema(New Schema.FeatureKeyMap(), False, False)
+                    Dim dt As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.FeatureKeyMap(), False, False)
                     Dim row As DataRow = dt.NewRow
                     row("GUID") = newFeatureIndexGroupGUID
                     row("SwitchGUID") = SyncArgs.SwitchGuid
                     row(Schema.FeatureKeyMap.Fields.Feature.ToString()) = sFeatureIndex
-                    row(Schema.FeatureKeyMap.Fields.SwitchType.ToString()) = CByte(Me.SwitchType)
+                    row(Schema.FeatureKeyMap.Fields.Switch_Type.ToString()) = CByte(Me.SwitchType)
                     dt.Rows.Add(row)
                     Dim ds As New DataSet
                     ds.Tables.Add(dt)
@@ -109,13 +109,13 @@ Partial Public Class SwitchSync
                     ' pointing at it, then the association linking that code to the software load.
                     ' Each later row needs the GUID created before it. VACANT names have already
                     ' left the method with the result column unset.
-                    Dim dtSWLF As DataTable = Utility.GetDataTableFromSchema(New Schema.SwitchFeature, False, False)
+                    Dim dtSWLF As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.SwitchFeature, False, False)
                     Dim rowSWLF As DataRow = dtSWLF.NewRow
                     rowSWLF("GUID") = newSWLFeatureGUID
                     ' The name always gets the DMS100 prefix whatever Me.SwitchType holds, so a
                     ' switch feature "ABC" is stored as "DMS100_ABC". The feature code row below
                     ' keeps the bare "ABC".
-                    rowSWLF(Schema.SwitchFeature.Fields.Name.ToString()) = String.Concat(Unique.DTO.Table.Switch.SwitchType.DMS100.ToString(), "_", manufacturer_Feature_Name)
+                    rowSWLF(Schema.SwitchFeature.Fields.Feature_Name.ToString()) = String.Concat(Unique.DTO.Table.Switch.SwitchType.DMS100.ToString(), "_", manufacturer_Feature_Name)
                     dtSWLF.Rows.Add(rowSWLF)
                     Dim dsSWLF As New DataSet
                     dsSWLF.Tables.Add(dtSWLF)
@@ -126,7 +126,7 @@ Partial Public Class SwitchSync
 
                     'Switch Feature Code
                     Dim maintGuid As Guid = System.Guid.NewGuid()
-                    Dim dtFC As DataTable = Utility.GetDataTableFromSchema(New Schema.SwitchFeatureCode, False, False)
+                    Dim dtFC As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.SwitchFeatureCode, False, False)
                     Dim rowFC As DataRow = dtFC.NewRow
                     rowFC("GUID") = maintGuid
                     rowFC(Schema.SwitchFeatureCode.Fields.SwitchFeatureGUID.ToString()) = newSWLFeatureGUID
@@ -145,9 +145,9 @@ Partial Public Class SwitchSync
                     FCObj.ProcessRequest(msFC, SyncArgs.UserPrivileges)
 
                     'Switchware Link 
-                    Dim dtSWLA As DataTable = Utility.GetDataTableFromSchema(New Schema.SwitchFeatureSoftwareAssociation, False, False)
+                    Dim dtSWLA As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.SwitchFeatureSoftwareAssociation, False, False)
                     rowSWLF = dtSWLA.NewRow
-                    rowSWLF(Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchFeatureCodeGUID.ToString()) = maintGuid
+                    rowSWLF(Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString()) = maintGuid
                     rowSWLF(Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchSoftwareLoadGUID.ToString()) = Me.m_switchSoftwareLoad
                     dtSWLA.Rows.Add(rowSWLF)
                     Dim dsSWLA As New DataSet
@@ -208,7 +208,7 @@ Partial Public Class SwitchSync
         Private Function GetSwitch_GUID_SwitchTypeOnly(ByVal GUID As System.Guid) As Byte
             Dim dHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Dim cb As New DAOHelper.DAOCommandBuilder(dHelper)
-            cb.AddRawSQLText("SELECT " & Schema.Switch.Fields.SwitchType.ToString() & " From " & Schema.Switch.TblName)
+            cb.AddRawSQLText("SELECT " & Schema.Switch.Fields.Switch_Type.ToString() & " From " & Schema.Switch.TblName)
             cb.AddRawSQLText(" WHERE ")
             cb.AddSQLExpression(Schema.Switch.Fields.GUID.ToString, "=", GUID, DbType.Guid)
             Dim r As Object
@@ -224,7 +224,7 @@ Partial Public Class SwitchSync
         Private Function GetSwitch_GUID_SoftwareLoadOnly(ByVal GUID As System.Guid) As System.Guid
             Dim dHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Dim cb As New DAOHelper.DAOCommandBuilder(dHelper)
-            cb.AddRawSQLText("SELECT " & Schema.Switch.Fields.SwitchSoftwareLoadGUID.ToString() & " From " & Schema.Switch.TblName)
+            cb.AddRawSQLText("SELECT " & Schema.Switch.Fields.SoftwareLoadGUID.ToString() & " From " & Schema.Switch.TblName)
             cb.AddRawSQLText(" WHERE ")
             cb.AddSQLExpression(Schema.Switch.Fields.GUID.ToString, "=", GUID, DbType.Guid)
             Dim r As Object
@@ -294,7 +294,7 @@ Partial Public Class SwitchSync
         End Function
 
 
-        Protected Overrides Function GetFilterFields() As CAIRS.Common.Helpers.DAOCore.ConfigSetSync.FilterFields
+        Protected Overrides Function GetFilterFields() As FilterFields
             Return FilterFields.NewFilter(New String() {Schema.NumberPlanListing.Fields.NumberPlanGUID.ToString()})
         End Function
 

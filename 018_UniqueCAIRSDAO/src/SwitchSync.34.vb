@@ -35,7 +35,7 @@ Partial Public Class SwitchSync
 			cbx.AddRawSQLText("SELECT * FROM ")
 			cbx.AddRawSQLText("ConfiguredSetButtonDetails")
 			cbx.AddRawSQLText(" WHERE ")
-			cbx.AddSQLExpression(SetMain.Fields.SetMainSwitchGUID.ToString, "=", switchGuid, DbType.Guid)
+			cbx.AddSQLExpression(Common.Schema.SetMain.Fields.SetMainSwitchGUID.ToString, "=", switchGuid, DbType.Guid)
 			Dim tblResults As DataTable = Nothing
 			Dim cmd As DbCommand = cbx.BuildDbCommand(True)
 			cmd.CommandTimeout = DisplayBuilder.CommandTimeout
@@ -48,12 +48,12 @@ Partial Public Class SwitchSync
 		End Function
 
 		Private Overloads Function GetFilterFields(ByVal alwaysMatchPortGuid As Boolean) As FilterFields
-			Dim portGuidField As String = SetMain.Fields.PortGUID.ToString
-			Dim btnLine As String = SetButton.Fields.SetButtonLineNo.ToString
-			Dim btnPos As String = SetButton.Fields.SetButtonPosition.ToString
-			Dim btnType As String = SetButton.Fields.SetButtonTypeID.ToString
-			Dim btnLabel As String = ConfiguredSetButtonDetails.SpecialFields.Label.ToString
-			Dim dnFieldName As String = DirectoryLine.Fields.DirectoryLineDN.ToString
+			Dim portGuidField As String = Common.Schema.SetMain.Fields.PortGUID.ToString
+			Dim btnLine As String = Common.Schema.SetButton.Fields.SetButtonLineNo.ToString
+			Dim btnPos As String = Common.Schema.SetButton.Fields.SetButtonPosition.ToString
+			Dim btnType As String = Common.Schema.SetButton.Fields.SetButtonTypeID.ToString
+			Dim btnLabel As String = Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Label.ToString
+			Dim dnFieldName As String = Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString
 
 			Dim fF As New FilterFields
 			fF.FnPortGuid = portGuidField
@@ -82,7 +82,7 @@ Partial Public Class SwitchSync
 		End Function
 
 		Protected Overrides Function FindMatchingRows(ByVal dataViewToFilter As DataView, ByVal MatchRow As DataRowView, ByVal xxPortGUID As Guid) As DataRowView()
-			Dim PortGUIDField As String = SetMain.Fields.PortGUID.ToString
+			Dim PortGUIDField As String = Common.Schema.SetMain.Fields.PortGUID.ToString
 
 			Dim id As Object = MatchRow(PortGUIDField)
 
@@ -98,11 +98,11 @@ Partial Public Class SwitchSync
 
 		Protected Overrides Function GetFilter(ByVal dataViewRow As DataRowView, ByVal xxPortGUID As Guid) As String
 			'use the data view row to see what I have
-			Dim portGuid As String = SetMain.Fields.PortGUID.ToString
-			Dim btnLine As String = SetButton.Fields.SetButtonLineNo.ToString
-			Dim btnPos As String = SetButton.Fields.SetButtonPosition.ToString
-			Dim btnType As String = SetButton.Fields.SetButtonTypeID.ToString
-			Dim btnLabel As String = ConfiguredSetButtonDetails.SpecialFields.Label.ToString
+			Dim portGuid As String = Common.Schema.SetMain.Fields.PortGUID.ToString
+			Dim btnLine As String = Common.Schema.SetButton.Fields.SetButtonLineNo.ToString
+			Dim btnPos As String = Common.Schema.SetButton.Fields.SetButtonPosition.ToString
+			Dim btnType As String = Common.Schema.SetButton.Fields.SetButtonTypeID.ToString
+			Dim btnLabel As String = Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Label.ToString
 
 			Dim labelValue As Object = dataViewRow(btnLabel)
 			Dim portGuidValue As Object = dataViewRow(portGuid)
@@ -116,7 +116,7 @@ Partial Public Class SwitchSync
 			ElseIf (SwitchType = Unique.DTO.Table.Switch.SwitchType.avaya_cm_4Digit OrElse SwitchType = Unique.DTO.Table.Switch.SwitchType.avaya_cm_3Digit) AndAlso Not xxPortGUID = Guid.Empty AndAlso xxPortGUID = GuidHelper.TryCastGuid(portGuidValue) Then
 				srFilter.Append(SQLExpr(btnLabel, "=", labelValue, GetType(String)))
 			ElseIf shouldMatchOnNumber Then
-				Dim dirNum As String = DirectoryLine.Fields.DirectoryLineDN.ToString
+				Dim dirNum As String = Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString
 				Dim dirNumValue As Object = dataViewRow(dirNum)
 
 				srFilter.Append(SQLExpr(dirNum, "=", dirNumValue, GetType(String)))
@@ -190,27 +190,27 @@ Partial Public Class SwitchSync
 				Dim tempData As PrefetchSetData = CType(prefetchData, PrefetchSetData)
 
 				Dim designElement As String = String.Empty
-				If Not association(SwitchSyncFieldAssociation.Fields.DesignElement.ToString) Is DBNull.Value Then
-					designElement = association(SwitchSyncFieldAssociation.Fields.DesignElement.ToString).ToString
+				If Not association(Common.Schema.SwitchSyncFieldAssociation.Fields.DesignElement.ToString) Is DBNull.Value Then
+					designElement = association(Common.Schema.SwitchSyncFieldAssociation.Fields.DesignElement.ToString).ToString
 				End If
 
 				Dim bFieldIsPartOfDevice As Boolean
 				' These three fields belong to the set as a device, not to a button, so they go
 				' through AddDeviceInformation.
-				If internalName = SetMain.Fields.SetMainLastDownloadDate.ToString OrElse internalName = ConfiguredSetButtonDetails.SpecialFields.textID.ToString Then
+				If internalName = Common.Schema.SetMain.Fields.SetMainLastDownloadDate.ToString OrElse internalName = Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.textID.ToString Then
 					bFieldIsPartOfDevice = True
 				Else
-					bFieldIsPartOfDevice = (internalName = ConfiguredSetButtonDetails.SpecialFields.Type.ToString)
+					bFieldIsPartOfDevice = (internalName = Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Type.ToString)
 				End If
 
 				If bFieldIsPartOfDevice Then
 					AddDeviceInformation(reportResultsRow, externalName, internalName, designElement, reportRow.Table, SyncArgs.SwitchGuid, Fields, reportRow, association.Table, tempData.SiteGuid, syncData, SwitchType)
-				ElseIf internalName <> ConfiguredSetButtonDetails.SpecialFields.Features.ToString Then
+				ElseIf internalName <> Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Features.ToString Then
 					AddValueToRow(reportResultsRow, externalName, internalName, designElement, reportRow.Table, SyncArgs.SwitchGuid, Fields, reportRow, association, tempData.SiteGuid, syncData, tempData.DNField)
 				Else
 					' This runs for each row, so the Contains check keeps Features in the compared
 					' columns only once.
-					If Not syncData.InternalColumnsToCompare.Contains(ConfiguredSetButtonDetails.SpecialFields.Features.ToString) Then syncData.InternalColumnsToCompare.Add(ConfiguredSetButtonDetails.SpecialFields.Features.ToString)
+					If Not syncData.InternalColumnsToCompare.Contains(Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Features.ToString) Then syncData.InternalColumnsToCompare.Add(Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Features.ToString)
 
 					If tempData.FeatureCategory = -2 Then
 						' This replaces any Status text already on the row, whereas a missing DN
@@ -250,7 +250,7 @@ Partial Public Class SwitchSync
 					  OrElse (SwitchType = Unique.DTO.Table.Switch.SwitchType.avaya_cm_3Digit AndAlso reportDataRow("LEN").ToString() <> "XX") Then
 					Dim dup As DataRowView() = reportResultView.FindRows(m_filterResults.BuildSearch(reportResultsRow))
 					If dup.Length > 1 Then
-						reportResultsRow(SetButton.Fields.SetButtonTypeID.ToString) = 1 'FEATURE ID
+						reportResultsRow(Common.Schema.SetButton.Fields.SetButtonTypeID.ToString) = 1 'FEATURE ID
 					End If
 				End If
 
@@ -272,15 +272,15 @@ Partial Public Class SwitchSync
 			Try
 				' Only the first CABLING_ID association is used. With none, Guid.Empty is
 				' returned.
-				Dim rowSet As DataRow() = associations.Select(SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & SetMain.Fields.CABLING_ID.ToString & "'")
+				Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.SetMain.Fields.CABLING_ID.ToString & "'")
 				If rowSet.Length > 0 Then
 					Dim objectRow As DataRow = rowSet(0)
-					If Not objectRow(SwitchSyncFieldAssociation.Fields.As400Expression.ToString) Is DBNull.Value AndAlso Not String.IsNullOrEmpty(objectRow(SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString) Then
-						Dim actualAddressToFind = GetValueFromExpression(reportRow, objectRow(SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString)
+					If Not objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString) Is DBNull.Value AndAlso Not String.IsNullOrEmpty(objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString) Then
+						Dim actualAddressToFind = GetValueFromExpression(reportRow, objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString)
 						actualSiteGuid = m_ConfigSetCommands.CmdSelectSiteGUID.LoadGuid(actualAddressToFind)
 					Else
 						'   the site guid is the address administration guid
-						actualSiteGuid = New Guid(rowSet(0)(SwitchSyncFieldAssociation.Fields.CairsDBField.ToString).ToString)
+						actualSiteGuid = New Guid(rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.CairsDBField.ToString).ToString)
 					End If
 				End If
 
@@ -296,9 +296,9 @@ Partial Public Class SwitchSync
 				Dim dnField As String = ""
 				' Returns an empty string when no DN association exists, and GetFeatureCategory
 				' then returns 4.
-				Dim rowSet As DataRow() = associations.Select(SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
+				Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
 				If rowSet.Length > 0 Then
-					dnField = rowSet(0)(SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString
+					dnField = rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString
 				End If
 				Return dnField
 			Finally
@@ -316,9 +316,9 @@ Partial Public Class SwitchSync
                     If RowIsNumber(reportRow, dnField) Then
                         Dim porttypeField As String = ""
 
-                        Dim rowSet As DataRow() = associations.Select(SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & SetMain.Fields.PortGUID.ToString & "'")
+                        Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.SetMain.Fields.PortGUID.ToString & "'")
                         If rowSet.Length > 0 Then
-                            porttypeField = rowSet(0)(SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString
+                            porttypeField = rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString
                         End If
 
                         If Not reportRow(porttypeField) Is DBNull.Value Then
@@ -329,8 +329,8 @@ Partial Public Class SwitchSync
                             ' pass on unchanged.
                             If portType = 4 Then portType = -2
                         Else
-                            Dim nrowSet As DataRow() = associations.Select(SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
-                            Dim fieldValue As Object = nrowSet(0)(SwitchSyncFieldAssociation.Fields.CairsDBField.ToString)
+                            Dim nrowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
+                            Dim fieldValue As Object = nrowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.CairsDBField.ToString)
                             If Not fieldValue Is DBNull.Value Then
                                 Dim existingPort As Guid = CType(fieldValue, Guid)
 
@@ -357,7 +357,7 @@ Partial Public Class SwitchSync
 		End Property
 
 		Protected Overrides Sub PopulateStatusFieldWithMissingFieldInfo(ByVal row As DataRow, ByVal originalValue As Object, ByVal columnName As String)
-			If Not columnName = DirectoryLine.Fields.DirectoryLineDN.ToString Then
+			If Not columnName = Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString Then
 				Call MyBase.PopulateStatusFieldWithMissingFieldInfo(row, originalValue, columnName)
 			Else
 				If row("Status") Is DBNull.Value Then
@@ -376,11 +376,11 @@ Partial Public Class SwitchSync
 			CESSwitchSyncHelper.UpdateMajorProgress(SyncArgs.SyncLogGuid, 5, "Checking multiple appearances", SyncArgs.Performance)
 
 			'only want to check multi-appearance keys if there are at least 2 of the same directorynumber
-			Dim DirectoryListingKey As String = DirectoryLine.Fields.DirectoryLineDN.ToString
+			Dim DirectoryListingKey As String = Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString
 			Dim DirectoryLineGuid As String = "DirectoryLineGUID"
-			Dim DirectoryLineGuidCAIRS As String = DirectoryLine.Fields.DirectoryGUID.ToString
-			Dim recordstate As String = SwitchSyncCommonFields.RecordState.ToString
-			Dim processingstate As String = SwitchSyncCommonFields.ProcessingState.ToString
+			Dim DirectoryLineGuidCAIRS As String = Common.Schema.DirectoryLine.Fields.DirectoryGUID.ToString
+			Dim recordstate As String = SwitchSyncCommonFields.Record_State.ToString
+			Dim processingstate As String = SwitchSyncCommonFields.Processing_State.ToString
 
 			'capture all records that we're examining
 			Dim isFullSyncView As DataView = New DataView(Me.ReportResults)
@@ -410,7 +410,7 @@ Partial Public Class SwitchSync
 
                 ' An in-sync MADN row that still carries a DirectoryGUID has its current values
                 ' copied into the _CAIRS columns and is then cleared and set out of sync.
-                If CByte(rowView(recordstate)) = CType(Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.RecordInSync, Byte) Then
+                If CByte(rowView(recordstate)) = CType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState.In_Sync, Byte) Then
                     If Not rowView(DirectoryLineGuidCAIRS) Is DBNull.Value Then
                         bClearDL = True
                         'set the _CAIRS copy
@@ -426,7 +426,7 @@ Partial Public Class SwitchSync
                 End If
 				If bClearDL Then
                     rowView(processingstate) = 0 'NoChange
-                    rowView(recordstate) = CInt(Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.RecordOutOfSync) 'can't use this key - it's not going to sync so don't change
+                    rowView(recordstate) = CInt(DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync) 'can't use this key - it's not going to sync so don't change
 					rowView(DirectoryLineGuidCAIRS) = DBNull.Value
 				End If
 			Next
@@ -444,7 +444,7 @@ Partial Public Class SwitchSync
 				' is used.
 				isFullSyncView.RowFilter = fullSyncRowFilter & " AND " & DirectoryListingKey & " = '" & Convert.ToString(dln) & "'"
 
-                Dim currentRecordState As Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState = CType(rowView(recordstate), Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState)
+                Dim currentRecordState As DTO.Table.SwitchSyncProject.SwitchSyncRecordState = CType(rowView(recordstate), DTO.Table.SwitchSyncProject.SwitchSyncRecordState)
 
 				If isFullSyncView.Count > 0 Then
 					Dim fullDirectoryListingGuid As Guid = CType(isFullSyncView.Item(0).Item(DirectoryLineGuid), Guid)
@@ -462,7 +462,7 @@ Partial Public Class SwitchSync
 					End If
 
 					If bUseFullSyncData Then
-						If currentRecordState = Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.RecordInSync Then
+						If currentRecordState = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.In_Sync Then
                             ChangeRowFromInSyncToOutOfSync(rowView, recordstate, processingstate)
 						End If
 						rowView(DirectoryLineGuidCAIRS) = CType(fullDirectoryListingGuid, Guid)
@@ -472,7 +472,7 @@ Partial Public Class SwitchSync
 						' Without a matching MADN row, a leftover DirectoryGUID is cleared only on
 						' a full sync; a partial sync leaves it as it is.
 						If isFullSync Then
-							If currentRecordState = Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.RecordInSync Then
+							If currentRecordState = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.In_Sync Then
 								ChangeRowFromInSyncToOutOfSync(rowView, recordstate, processingstate)
 							End If
 							rowView(DirectoryLineGuidCAIRS) = DBNull.Value
@@ -491,7 +491,7 @@ Partial Public Class SwitchSync
 				Dim sCairs As String = Me.ReportResults.Columns(iField).ColumnName
 				rowToSetOutOfSync(sCairs & "_CAIRS") = rowToSetOutOfSync(sCairs) 'for offline database, I don't want to show the copied from fields
 			Next
-			rowToSetOutOfSync(recordStateName) = CInt(Unique.CAIRS.Common.Schema.SwitchSyncProject.SwitchSyncRecordState.RecordOutOfSync)
+			rowToSetOutOfSync(recordStateName) = CInt(DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync)
 			rowToSetOutOfSync(processingStateName) = 0 'NoChange
 		End Sub
 	End Class

@@ -200,7 +200,7 @@ Partial Public Class SwitchSync
 
             ' Without a bidirectional comparison, current records missing from the switch report
             ' are never added, so no row gets result 3.
-            If SyncArgs.CompType = SwitchSyncProject.ComparisonType.BidirectionalComparison Then
+            If SyncArgs.CompType = DTO.Table.SwitchSyncProject.ComparisonType.Compare_All Then
                 CompareAgainstCurrent_CheckCairsRecords(cairsDataView, switchDataView, colsToIgnoreOnCompare, syncData, xxPortGUID)
             End If
         End Sub
@@ -481,12 +481,12 @@ Partial Public Class SwitchSync
         ''' Returns the GUID of the XX port that belongs to the switch associated with the switch records.
         ''' </summary>
         Private Function CS2100_GetXXPortGUID(ByVal cairsDataView As DataView, ByVal switchDataView As DataView) As Guid
-            Dim pd As New PortDetail
-            Dim pg As New PortGroup
-            Dim sw As New Switch
+            Dim pd As New Common.Schema.PortDetail
+            Dim pg As New Common.Schema.PortGroup
+            Dim sw As New Common.Schema.Switch
             ' Reads the switch GUID from the first switch row only, so the switch table must not
             ' be empty.
-            Dim associatedSwitchGuid As Guid = GuidHelper.ObjectToGuid(switchDataView.Table.Rows(0).Item(pg.Fn(PortGroup.Fields.AssociatedSwitchGuid, False)))
+            Dim associatedSwitchGuid As Guid = GuidHelper.ObjectToGuid(switchDataView.Table.Rows(0).Item(pg.Fn(Common.Schema.PortGroup.Fields.AssociatedSwitchGuid, False)))
 
             Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
             'get XX PortGuid for the current summary record
@@ -494,17 +494,17 @@ Partial Public Class SwitchSync
             ' Finds the port numbered "XX" on that switch through its port group. ExecuteScalar
             ' returns the first column of the first row, so if several such ports exist only one
             ' is used.
-            xxPortDA.AddRawSQLText("SELECT " & pd.Fn(PortDetail.Fields.GUID, True))
+            xxPortDA.AddRawSQLText("SELECT " & pd.Fn(Common.Schema.PortDetail.Fields.GUID, True))
             xxPortDA.AddRawSQLText(" FROM " & pd.TableName & " INNER JOIN ")
-            xxPortDA.AddRawSQLText(pg.TableName & " ON " & pd.Fn(PortDetail.Fields.PortGroup, True))
-            xxPortDA.AddRawSQLText(" = " & pg.Fn(PortGroup.Fields.GUID, True) & " INNER JOIN ")
-            xxPortDA.AddRawSQLText(sw.TableName & " ON " & pg.Fn(PortGroup.Fields.AssociatedSwitchGuid, True))
-            xxPortDA.AddRawSQLText(" = " & sw.Fn(Switch.Fields.GUID, True))
+            xxPortDA.AddRawSQLText(pg.TableName & " ON " & pd.Fn(Common.Schema.PortDetail.Fields.PortGroup, True))
+            xxPortDA.AddRawSQLText(" = " & pg.Fn(Common.Schema.PortGroup.Fields.GUID, True) & " INNER JOIN ")
+            xxPortDA.AddRawSQLText(sw.TableName & " ON " & pg.Fn(Common.Schema.PortGroup.Fields.AssociatedSwitchGuid, True))
+            xxPortDA.AddRawSQLText(" = " & sw.Fn(Common.Schema.Switch.Fields.GUID, True))
             xxPortDA.AddRawSQLText(" WHERE ")
             xxPortDA.AddRawSQLText("(")
-            xxPortDA.AddSQLExpression(pd.Fn(PortDetail.Fields.PortNum, False), "=", "XX", DbType.String)
+            xxPortDA.AddSQLExpression(pd.Fn(Common.Schema.PortDetail.Fields.PortNum, False), "=", "XX", DbType.String)
             xxPortDA.AddRawSQLText(") AND (")
-            xxPortDA.AddSQLExpression(sw.Fn(Switch.Fields.GUID, True), "=", associatedSwitchGuid, DbType.Guid)
+            xxPortDA.AddSQLExpression(sw.Fn(Common.Schema.Switch.Fields.GUID, True), "=", associatedSwitchGuid, DbType.Guid)
             xxPortDA.AddRawSQLText(")")
 
             Using cmd As DbCommand = xxPortDA.BuildDbCommand(True)
@@ -642,13 +642,13 @@ Partial Public Class SwitchSync
                 For Each assocRow As DataRow In Me.Associations.Rows
                     Dim switchFieldName As String =
                             StringManip.ObjectToString(
-                                assocRow(SwitchSyncFieldAssociation.Fields.SwitchFieldName.ToString))
+                                assocRow(Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchFieldName.ToString))
                     'this should never be the case.. but stops the duplicate guid generation. 
                     If switchFieldName = "GUID" Then Continue For
 
                     Dim switchTableName As String =
                             StringManip.ObjectToString(
-                                assocRow(SwitchSyncFieldAssociation.Fields.SwitchTableName.ToString))
+                                assocRow(Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchTableName.ToString))
 
                     If ReportResults.Columns.Contains(switchFieldName) Then
 
@@ -658,7 +658,7 @@ Partial Public Class SwitchSync
 
                     ElseIf switchTableName = View.ConfiguredSetButtonDetails.SpecialFields.SwitchReportView.ToString() AndAlso
                        ReportResults.Columns.Contains(switchTableName) AndAlso
-                       assocRow.Item(SwitchSyncFieldAssociation.Fields.ReportViewFieldName.ToString()).ToString =
+                       assocRow.Item(Common.Schema.SwitchSyncFieldAssociation.Fields.ReportViewFieldName.ToString()).ToString =
                        "PrimaryNumberOnSet" Then
                         'work around to handle the special case of the XX port
                         InsertValueIntoRow(sourceDataRow, reportResultsRow, syncData, switchFieldName, switchTableName,

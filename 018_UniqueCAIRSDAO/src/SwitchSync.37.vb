@@ -293,7 +293,7 @@ Partial Public Class SwitchSync
 			Dim dnView As New SyncSchema.View.DirectoryNumberBySwitch
 			dbCmd.AddRawSQLText("SELECT " & dnView.Fn(SyncSchema.View.DirectoryNumberBySwitch.Fields.DirectoryLineGUID) & " FROM " & dnView.ViewName)
 			dbCmd.AddRawSQLText(" WHERE ")
-			dbCmd.AddSQLExpression(dnView.Fn(SyncSchema.View.DirectoryNumberBySwitch.Fields.DirectoryNumber), "=", number, DbType.String)
+			dbCmd.AddSQLExpression(dnView.Fn(SyncSchema.View.DirectoryNumberBySwitch.Fields.Directory_Number), "=", number, DbType.String)
 			dbCmd.AddRawSQLText(" AND ")
 			dbCmd.AddSQLExpression(dnView.Fn(SyncSchema.View.DirectoryNumberBySwitch.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
 			Dim result As Object = BaseDaoHelper.DB.ExecuteScalar(dbCmd.BuildDbCommand)
@@ -341,7 +341,7 @@ Partial Public Class SwitchSync
 			' in several rows is merged once per row.
 			For Each dmGroup As DictionaryEntry In SwitchSpeedDialGroups
 				For Each drGroupRow In dtGroups.Rows
-					If CType(drGroupRow(schSwitchSpeedDialGroup.Fn(SyncSchema.SwitchSpeedDialGroup.Fields.SwitchSpeedDialGroupGUID)), Guid) = CType(dmGroup.Value, Guid) Then
+					If CType(drGroupRow(schSwitchSpeedDialGroup.Fn(SyncSchema.SwitchSpeedDialGroup.Fields.GUID)), Guid) = CType(dmGroup.Value, Guid) Then
 						dtChild = svGroupView.GetSwitchSpeedDialGroupView_switchSpeedDialGroupGUID(dmGroup.Value)
 						joinData.Merge(dtChild)
 					End If
@@ -351,7 +351,7 @@ Partial Public Class SwitchSync
 		End Function
 
 		Protected Overrides Function GetFilterFields() As FilterFields
-			Return FilterFields.NewFilter(New String() {SyncSchema.SwitchSpeedDialGroupMember.Fields.SpeedDialID.ToString, SyncSchema.SwitchSpeedDialGroupMember.Fields.SpeedDialGroupGUID.ToString})
+			Return FilterFields.NewFilter(New String() {SyncSchema.SwitchSpeedDialGroupMember.Fields.SpeedDialID.ToString, SyncSchema.SwitchSpeedDialGroupMember.Fields.SwitchSpeedDialGroupGUID.ToString})
 		End Function
 
 		''' <summary>
@@ -368,7 +368,7 @@ Partial Public Class SwitchSync
 		''' the speed dial group ID.
 		''' </summary>
 		Protected Overrides Sub InsertValueIntoRow(ByVal reportRow As System.Data.DataRow, ByVal ReportResultsRow As System.Data.DataRow, ByVal syncData As SyncComparisonData, ByVal internalName As String, ByVal externalName As String, ByVal association As System.Data.DataRow, ByVal prefetchData As Object)
-			If internalName = SyncSchema.SwitchSpeedDialGroupMember.Fields.SpeedDialGroupGUID.ToString Then
+			If internalName = SyncSchema.SwitchSpeedDialGroupMember.Fields.SwitchSpeedDialGroupGUID.ToString Then
 				'Get or insert speed dial group	
 				If Not syncData.InternalColumnsToCompare.Contains(internalName) Then syncData.InternalColumnsToCompare.Add(internalName)
 				Dim speedDialGroupID As String = ""
@@ -486,9 +486,9 @@ Partial Public Class SwitchSync
 
 				' Selects SwitchFeatureGUID by FeatureName. The single parameter holds
 				' String.Empty until FeatureName is set.
-				cmd.AddRawSQLText("SELECT " & m_schSwitchFeature.Fn(SyncSchema.SwitchFeature.Fields.SwitchFeatureGUID) & " FROM " & m_schSwitchFeature.TableName)
+				cmd.AddRawSQLText("SELECT " & m_schSwitchFeature.Fn(SyncSchema.SwitchFeature.Fields.GUID) & " FROM " & m_schSwitchFeature.TableName)
 				cmd.AddRawSQLText(" WHERE ")
-				cmd.AddSQLExpression(m_schSwitchFeature.Fn(SyncSchema.SwitchFeature.Fields.FeatureName), "=", String.Empty, DbType.String)
+				cmd.AddSQLExpression(m_schSwitchFeature.Fn(SyncSchema.SwitchFeature.Fields.Feature_Name), "=", String.Empty, DbType.String)
 
 				m_dbCmd = cmd.BuildDbCommand()
 			End Sub

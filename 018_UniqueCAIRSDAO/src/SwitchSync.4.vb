@@ -38,8 +38,8 @@ Partial Public Class SwitchSync
             If dtb.Rows.Count > 0 Then
                 For Each r As System.Data.DataRow In dtb.Rows
                     Dim idValue As System.Guid = r(ssync.Fn(SwitchSyncSchedule.Fields.GUID, False))
-                    Dim switchIdValue As System.Guid = r(ssync.Fn(SwitchSyncSchedule.Fields.Switch_GUID, False))
-                    Dim syncTypeValue As Byte = r(ssync.Fn(SwitchSyncSchedule.Fields.Sync_Type, False))
+                    Dim switchIdValue As System.Guid = r(ssync.Fn(SwitchSyncSchedule.Fields.SwitchGUID, False))
+                    Dim syncTypeValue As Byte = r(ssync.Fn(SwitchSyncSchedule.Fields.SyncType, False))
                     If switchIdValue = SwitchGUID And syncTypeValue = SyncType Then
                         'found row find nextruntime and save.
                         Dim nextrun As DateTime = Me.CalculateNextRunTime(r, False)
@@ -112,15 +112,15 @@ Partial Public Class SwitchSync
 
         Dim id As Guid = System.Guid.NewGuid
         Dim r As DataRow = dt.NewRow()
-        r(schema.Fn(SwitchSyncLog_EWSD.Fields.GUID, False)) = id
-        r(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch_GUID, False)) = m_SwitchGUID
-        r(schema.Fn(SwitchSyncLog_EWSD.Fields.Switch_Type, False)) = switchType
-        r(schema.Fn(SwitchSyncLog_EWSD.Fields.Sync_Type, False)) = m_SyncType
-        r(schema.Fn(SwitchSyncLog_EWSD.Fields.Cairs_Request_ID, False)) = m_RequestID
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.GUID, False)) = id
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False)) = m_SwitchGUID
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchType, False)) = switchType
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False)) = m_SyncType
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Cairs_Request_ID, False)) = m_RequestID
         ' Only the pairing of switch type 1 with sync type 102 gets "X". Every other
         ' combination leaves the column unset.
         If switchType = 1 And m_SyncType = 102 Then
-            r(schema.Fn(SwitchSyncLog_EWSD.Fields.Additional_Parameter, False)) = "X"
+            r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Additional_Parameter, False)) = "X"
         End If
         dt.Rows.Add(r)
 
@@ -139,7 +139,7 @@ Partial Public Class SwitchSync
 
         Dim dt As DataTable = GetSwitchSyncLog_EWSD_RequestGUID(requestID)
         Dim r As DataRow = dt.Rows(0)
-        r(schema.Fn(SwitchSyncLog_EWSD.Fields.Additional_Parameter, False)) = searchText
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Additional_Parameter, False)) = searchText
         UpdateSwitchSyncLog_EWSDTable(dt)
     End Sub
 
@@ -148,7 +148,7 @@ Partial Public Class SwitchSync
     ''' compares equal to "". Any other value checks the range from beginNumber to endNumber.
     ''' </summary>
     Private Sub Do_VerifyNumberPlan(ByVal p_modelState As Utilities.ModelState)
-        Dim numberPlanSchema As New NumberPlanListing
+        Dim numberPlanSchema As New Common.Schema.NumberPlanListing
         Dim switchid As Guid = p_modelState.HashTable("SwitchGUID")
         Dim beginNumber As String = CStr(p_modelState.HashTable("beginNumber"))
         Dim endNumber As String = CStr(p_modelState.HashTable("endnumber"))
@@ -190,7 +190,7 @@ Partial Public Class SwitchSync
         If dt.Rows.Count > 0 Then
             Dim dr As DataRow = dt.Rows(0)
             ' Only the first matching report row is used.
-            Dim resultdate As DateTime = CDate(dr(switchreport.Fn(SwitchReports.Fields.Last_run_time, False)))
+            Dim resultdate As DateTime = CDate(dr(switchreport.Fn(Common.Schema.SwitchReports.Fields.Last_run_time, False)))
             p_modelState.HashTable.Add("Date", resultdate)
             p_modelState.HashTable.Add("ErrorMsg", "")
         Else
@@ -223,7 +223,7 @@ Partial Public Class SwitchSync
             For x = 100 To 104
                 If dtSwitchSyncSchedule.Rows.Count > 0 Then
                     For Each r As System.Data.DataRow In dtSwitchSyncSchedule.Rows
-                        Dim syncTypeValue As Byte = r(switchSyncSchema.Fn(SwitchSyncSchedule.Fields.Sync_Type, False))
+                        Dim syncTypeValue As Byte = r(switchSyncSchema.Fn(SwitchSyncSchedule.Fields.SyncType, False))
                         If syncTypeValue = x Then
                             syncExists = True
                             Exit For
@@ -313,7 +313,7 @@ Partial Public Class SwitchSync
             devicenumber = CByte(drSetDevice(setDeviceSchema.Fn(SwitchSync_EWSD_SetDevice.Fields.Seq_Nbr, False)))
         End If
 
-        Dim numberPlanSchema As New NumberPlanListing
+        Dim numberPlanSchema As New Common.Schema.NumberPlanListing
         ' The exact number-plan lookup runs first, and the by-switch lookup is the fallback.
         Dim dtNumberPlan As DataTable = GetNumberPlanListing_SwitchGUID_DirectoryNumber(m_SwitchGUID, dn)
         Dim drNumperPlan As DataRow
@@ -321,12 +321,12 @@ Partial Public Class SwitchSync
         If dtNumberPlan.Rows.Count > 0 Then
             'DirectoryNumber found
             drNumperPlan = dtNumberPlan.Rows(0)
-            numberPlan = drNumperPlan(numberPlanSchema.Fn(NumberPlanListing.Fields.Number_Plan_GUID, False))
+            numberPlan = drNumperPlan(numberPlanSchema.Fn(Common.Schema.NumberPlanListing.Fields.NumberPlanGUID, False))
         Else
             dtNumberPlan = GetNumberPlanListingBySwitch_SwitchGUID_DirNumber(m_SwitchGUID, dn)
             If dtNumberPlan.Rows.Count > 0 Then
                 drNumperPlan = dtNumberPlan.Rows(0)
-                numberPlan = drNumperPlan(numberPlanSchema.Fn(NumberPlanListing.Fields.Number_Plan_GUID, False))
+                numberPlan = drNumperPlan(numberPlanSchema.Fn(Common.Schema.NumberPlanListing.Fields.NumberPlanGUID, False))
             Else
                 If multipleRecords Then
                     p_modelState.HashTable("ErrorMsg") = "Cannot add directory does not exist for this switch."
@@ -338,7 +338,7 @@ Partial Public Class SwitchSync
         End If
 
         p_modelState.HashTable("DialPlanGUID") = numberPlan
-        Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_)
+        Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_EWSD_SetDevice.Fields.GUID.ToString, "=", SyncTableItemGUID, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
 
@@ -379,8 +379,8 @@ Partial Public Class SwitchSync
             ' BuildSiteDropdownFromLoadedSiteTree reads it further down.
             maintenance.DoSiteTree(p_modelState, m_UserPrivs, Nothing)
 
-            Dim search2 As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_)
-            search2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSyncNSetDeviceList.Fields.Set_GUID.ToString, "=", System.Guid.Empty, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+            Dim search2 As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
+            search2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSyncNSetDeviceList.Fields.SetGUID.ToString, "=", System.Guid.Empty, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             'get Information CAIRSSETDEVICEINFO
             displayBuilder.BuildDisplayDataByUserPrivileges("SwitchSync.List.CAIRSSETDEVICEINFO", m_UserPrivs, search2, Nothing, Nothing, dsSwitchAndCAIRSData, Nothing, Nothing, Nothing)
 
@@ -431,7 +431,7 @@ Partial Public Class SwitchSync
             If dtSetDeviceList.Rows.Count = 0 And number_Start < 2 Then
                 ' drNumperPlan is always assigned by this point, because both lookups that
                 ' could leave it unset end in a Return or a Throw.
-                Dim NumberPlan_GUID As Guid = drNumperPlan(numberPlanSchema.Fn(NumberPlanListing.Fields.GUID, False))
+                Dim NumberPlan_GUID As Guid = drNumperPlan(numberPlanSchema.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False))
                 dtSetDeviceList = GetSwitch_EWSD_SetDeviceRecords_FindRecord(m_SwitchGUID, dtSetDeviceCairs, NumberPlan_GUID, True)
             End If
 
@@ -449,7 +449,7 @@ Partial Public Class SwitchSync
                     ' Otherwise it is cleared, and the site list is trimmed to the switch's
                     ' associated sites below.
                     If numberofSides = number_Start Then
-                        associatedSiteGuid = drSetDeviceCairs(SwitchSyncSchema.Fn(SwitchSyncNSetDeviceList.Fields.Site_GUID))
+                        associatedSiteGuid = drSetDeviceCairs(SwitchSyncSchema.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID))
 
                         'add to dataset and dropdown combo
                         dsSwitchAndCAIRSData.Tables(SwitchSyncSchema.ViewName).ImportRow(drSetDeviceCairs)
@@ -461,10 +461,10 @@ Partial Public Class SwitchSync
 
             'Add Site Drop-Down
             Dim dt As DataTable = dsSwitchAndCAIRSData.Tables(SwitchSyncSchema.ViewName)
-            Dim dc As DataColumn = dt.Columns(SwitchSyncSchema.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.Site_GUID))
+            Dim dc As DataColumn = dt.Columns(SwitchSyncSchema.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.SiteGUID))
             maintenance.BuildSiteDropdownFromLoadedSiteTree(p_modelState, dc, True)
 
-            Dim dtDropDownSiteTree As DataTable = dsSwitchAndCAIRSData.Tables("DropDown_" & Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.Site_GUID.ToString)
+            Dim dtDropDownSiteTree As DataTable = dsSwitchAndCAIRSData.Tables("DropDown_" & Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.SiteGUID.ToString)
 
             'Check if the associated site is still present
             If dtSetDeviceList.Rows.Count > 0 Then
@@ -494,7 +494,7 @@ Partial Public Class SwitchSync
                 Dim dt1 As DataTable = Me.GetSwitchSiteAssociation_SwitchGUID(m_SwitchGUID)
                 Dim gl As New List(Of Guid)
                 For Each dr As DataRow In dt1.Rows
-                    gl.Add(CType(dr(siteSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSiteAssociation.Fields.Site_GUID, False)), Guid))
+                    gl.Add(CType(dr(siteSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSiteAssociation.Fields.SiteGUID, False)), Guid))
                 Next
 
                 If dtDropDownSiteTree.Rows.Count > 0 Then

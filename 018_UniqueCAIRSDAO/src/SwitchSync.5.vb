@@ -43,7 +43,7 @@ Partial Public Class SwitchSync
       dtDefinitelyPort = GetDirectoryNumberAssigned_NumberPlanListingGUID(itemGUID)
     Else
       Dim dtRelatedSetMain As DataTable = GetSetMain_PortGUID(itemGUID)
-      Dim smTmp As SetMain = New SetMain
+      Dim smTmp As Common.Schema.SetMain = New SetMain
       Dim setguid As Guid = System.Guid.Empty
       ' Only the first set on the port is used. When the port has none, setguid stays Guid.Empty
       ' and is still passed to the lookup.
@@ -60,13 +60,13 @@ Partial Public Class SwitchSync
       Dim setbuttonguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.SetButtonGUID))
       Dim directorylinepropertiesguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.DirectoryLinePropertiesGUID))
       Dim numberplanlistingguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.NumberPlanListingGUID))
-      Dim dnTmp As String = dr.Item(nplTmp.Fn(nplTmp.DirectoryNumber))
+      Dim dnTmp As String = dr.Item(nplTmp.Fn(nplTmp.Directory_Number))
       Dim dtSetButton As DataTable = GetSetButton_GUID(setbuttonguid)
       ' These lookups must each return a row, because Rows(0) throws when the table is empty.
       Dim drSetButton As DataRow = dtSetButton.Rows(0)
       Dim SetKey As Byte = drSetButton.Item(sbTmp.Fn(sbTmp.SetKey))
       'Get PortGUID by SetMainGUID
-      Dim smTmp As New SetMain
+      Dim smTmp As New Common.Schema.SetMain
       Dim dtSetMain As DataTable = GetSetMain_GUID(setmainguid)
       Dim drSetMain As DataRow = dtSetMain.Rows(0)
       Dim portguid As Guid = drSetMain.Item(smTmp.Fn(smTmp.PortGUID))
@@ -131,7 +131,7 @@ Partial Public Class SwitchSync
         Dim dtPortForSetButton As DataTable = GetPortDetail_PortGUID(portguidactive)
         If dtPortForSetButton.Rows.Count > 0 Then
           Dim drPortForSetButton As DataRow = dtPortForSetButton.Rows(0)
-          PortCard = drPortForSetButton.Item(pdTmp.Fn(pdTmp.Cardname))
+          PortCard = drPortForSetButton.Item(pdTmp.Fn(pdTmp.Card_Name))
           PortNumber = drPortForSetButton.Item(pdTmp.Fn(pdTmp.PortNumber))
         End If
       End If
@@ -286,7 +286,7 @@ Partial Public Class SwitchSync
     Dim dTmp As New DisplayBuilderHelper
     Dim sgNew As New Search.Group
 
-    sgNew.AddItemToSearch(New Search.Item(Schema.SwitchSync_EWSD_Port.Fields.SwitchSync_EWSD_PortGUID.ToString(), "=", SyncTableItemGUID, DbType.Guid))
+    sgNew.AddItemToSearch(New Search.Item(Schema.SwitchSync_EWSD_Port.Fields.GUID.ToString(), "=", SyncTableItemGUID, DbType.Guid))
     Dim dsEWSDPort As DataSet = dTmp.BuildDisplayDataByUserPrivileges("SwitchSync.List.EWSDPORTSYNC", Me.m_UserPrivs, sgNew)
     ' Only the first sync row's PortString is used as the card name.
     If dsEWSDPort.Tables(sset.TableName).Rows.Count > 0 Then
@@ -294,7 +294,7 @@ Partial Public Class SwitchSync
 
       ' Get port guid associated with portCard and switch
       Dim sgPort As New Search.Group
-      sgPort.AddItemToSearch(New Search.Item(Schema.PortDetail.Fields.Cardname.ToString(), "=", portCard, DbType.String))
+      sgPort.AddItemToSearch(New Search.Item(Schema.PortDetail.Fields.Card_Name.ToString(), "=", portCard, DbType.String))
 
       ' Build the port group guid subquery 
       Dim pg As New Schema.PortGroup
@@ -336,7 +336,7 @@ Partial Public Class SwitchSync
 
     Dim dTmp As New DisplayBuilderHelper
     Dim sgNew As New Search.Group
-    sgNew.AddItemToSearch(New Search.Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchSync_EWSD_KeyFeatureGUID.ToString(), "=", syncTableItemGUID, DbType.Guid))
+    sgNew.AddItemToSearch(New Search.Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.GUID.ToString(), "=", syncTableItemGUID, DbType.Guid))
     Dim dsEWSDKeyFeature As DataSet = dTmp.BuildDisplayDataByUserPrivileges("SwitchSync.List.EWSDKEYFEATURESYNC", Me.m_UserPrivs, sgNew)
 
     If dsEWSDKeyFeature.Tables(sset.TableName).Rows.Count > 0 Then

@@ -35,7 +35,7 @@ Partial Public Class SwitchSync
         '
         'Build search Criteria for SwitchSync_EWSD_HuntGroup table
         '
-        searchGroupHuntGroupParent = New Search.Group(SearchOperator.And_Operator)
+        searchGroupHuntGroupParent = New Search.Group(SearchOperator.[AND])
         searchGroupHuntGroupParent.AddItemToSearch(New Search.Item(Schema.SwitchSync_EWSD_HuntGroup.Fields.SyncTableUniqueItemGUID.ToString, "=", SyncTableItemGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
         dbHuntGroupDS = dbh.BuildDisplayDataByUserPrivileges("SwitchSync.List.HUNTGROUPSYNC", m_UserPrivs, searchGroupHuntGroupParent, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
@@ -52,7 +52,7 @@ Partial Public Class SwitchSync
             '
             '   If the record is found get the record that matches all the criteria
             '
-            searchGroupHuntGroup = New Search.Group(Search.SearchOperator.And_Operator)
+            searchGroupHuntGroup = New Search.Group(Search.SearchOperator.[AND])
             searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.HuntGroupParent.ToString, "=", HuntGroupParent, DbType.String, "", SimpleSqlFunctionType.None))
             searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.HuntGroup.ToString, "=", SwitchHuntGroup, DbType.Int32, "", SimpleSqlFunctionType.None))
             searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
@@ -137,7 +137,7 @@ Partial Public Class SwitchSync
             SetTypeGuid = CType(nDrow(schView_SwitchSyncNSetDeviceList.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.GUID_SetType)), Guid)
             Dim dataTableST As DataTable = GetSetType_GUID(SetTypeGuid)
             Dim drWST As DataRow = dataTableST.Rows(0)
-            Dim _category As Byte = CByte(drWST(schSetType.Fn(Schema.SetType.Fields.Category, False)))
+            Dim _category As Byte = CByte(drWST(schSetType.Fn(Schema.SetType.Fields.Set_Category, False)))
             If Not _category = setCategory Then
                 Throw New Utilities.UniqueException("Set on same Port and Number already exists in Cairs and requires attention. Set Type on port associated to this record is not the same as the Set Type selected. One is analog while the other is digital!")
             End If
@@ -255,7 +255,7 @@ Partial Public Class SwitchSync
         ' Needs at least one row in the SwitchSync_EWSD_SetDevice table. Only the first row is
         ' read.
         Dim nDrow As DataRow = SwitchSyncCAIRSSetDeviceInfoTable.Rows(0)
-        Dim portName As String = CStr(nDrow(schSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.PortName, False)))
+        Dim portName As String = CStr(nDrow(schSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False)))
 
 
         Dim dtSetTypeTemplate As DataTable = GetViewSetTypeInSetTemplate_SwitchGUID_SetCategory(SwitchGUID, category)

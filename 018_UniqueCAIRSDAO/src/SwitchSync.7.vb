@@ -246,7 +246,7 @@ Partial Public Class SwitchSync
         Dim daysToKeep As Integer
         If dtDeleteDate.Rows.Count > 0 Then
             drDeleteDate = dtDeleteDate.Rows(0)
-            daysToKeep = CInt(drDeleteDate(schemaSystemSettings.Fn(Schema.SystemSettings.Fields.settingValue)))
+            daysToKeep = CInt(drDeleteDate(schemaSystemSettings.Fn(Schema.SystemSettings.Fields.Setting_Value)))
         Else
             ' Used when the setting row is missing. A setting row whose value is not numeric
             ' throws in CInt instead.

@@ -96,10 +96,10 @@ Partial Public Class SwitchSync
             strLCC = value
             Dim cmd1 As DAOHelper.DAOCommandBuilder
             cmd1 = New DAOHelper.DAOCommandBuilder(daoHelper)
-            cmd1.AddRawSQLText("SELECT " & SwitchClassOfService.Fields.SwitchClassOfServiceGUID.ToString & " FROM SwitchClassOfService WHERE ")
+            cmd1.AddRawSQLText("SELECT " & Common.Schema.SwitchClassOfService.Fields.SwitchClassOfServiceGUID.ToString & " FROM SwitchClassOfService WHERE ")
             cmd1.AddSQLExpression(Schema.SwitchClassOfService.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid)
             cmd1.AddRawSQLText(" AND ")
-            cmd1.AddSQLExpression(SwitchClassOfService.Fields.ClassOfService.ToString, "=", value, DbType.String)
+            cmd1.AddSQLExpression(Common.Schema.SwitchClassOfService.Fields.ClassOfService.ToString, "=", value, DbType.String)
 
             Using cmd As DbCommand = cmd1.BuildDbCommand()
                 ' ExecuteScalar gives the first column of the first row. It gives Nothing when
@@ -215,10 +215,10 @@ Partial Public Class SwitchSync
             strLCC = value
             Dim cmd1 As DAOHelper.DAOCommandBuilder
             cmd1 = New DAOHelper.DAOCommandBuilder(daoHelper)
-            cmd1.AddRawSQLText("SELECT " & SwitchClassOfRestriction.Fields.SwitchClassOfRestrictionGUID.ToString & " FROM SwitchClassOfRestriction WHERE ")
+            cmd1.AddRawSQLText("SELECT " & Common.Schema.SwitchClassOfRestriction.Fields.GUID.ToString & " FROM SwitchClassOfRestriction WHERE ")
             cmd1.AddSQLExpression(Schema.SwitchClassOfRestriction.Fields.SwitchGUID.ToString, "=", SwitchGUID, DbType.Guid)
             cmd1.AddRawSQLText(" AND ")
-            cmd1.AddSQLExpression(SwitchClassOfRestriction.Fields.ClassOfRestriction.ToString, "=", value, DbType.String)
+            cmd1.AddSQLExpression(Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString, "=", value, DbType.String)
 
             Using cmd As DbCommand = cmd1.BuildDbCommand()
                 retObj = daoHelper.DB.ExecuteScalar(cmd)
@@ -233,9 +233,9 @@ Partial Public Class SwitchSync
                 Dim dr As DataRow
 
                 dr = dt.NewRow
-                dr(sw.Fn(Schema.SwitchClassOfRestriction.Fields.SwitchClassOfRestrictionGUID)) = retObj
+                dr(sw.Fn(Schema.SwitchClassOfRestriction.Fields.GUID)) = retObj
                 dr(sw.Fn(Schema.SwitchClassOfRestriction.Fields.SwitchGUID)) = SwitchGUID
-                dr(sw.Fn(Schema.SwitchClassOfRestriction.Fields.ClassOfRestriction)) = value
+                dr(sw.Fn(Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction)) = value
                 dt.Rows.Add(dr)
 
                 ' Rows are inserted through the restriction select command, so the generated
@@ -269,7 +269,7 @@ Partial Public Class SwitchSync
         cmd.AddRawSQLText("SELECT * From " & sw.TableName)
         cmd.AddRawSQLText(" WHERE ")
 
-        cmd.AddSQLExpression(sw.Fn(Schema.SwitchClassOfRestriction.Fields.SwitchClassOfRestrictionGUID), "=", Guid.Empty, DbType.Guid)
+        cmd.AddSQLExpression(sw.Fn(Schema.SwitchClassOfRestriction.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
         Return cmd.BuildDbCommand()
     End Function

@@ -114,10 +114,10 @@ Partial Public Class SwitchSync
         Dim setType As New CAIRS.Common.Schema.SetType
 
         With New DAOHelper.DAOCommandBuilder(dao)
-            .AddRawSQLText("SELECT " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetType) & " FROM SetTypeBySwitchType")
+            .AddRawSQLText("SELECT " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID) & " FROM SetTypeBySwitchType")
             ' The inner join exists so the filter below can test CategoryType, which lives on
             ' SetType, while the result still lists SetTypeBySwitchType.SetType values.
-            .AddRawSQLText(" INNER JOIN " & setType.TableName & " ON " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetType) & " = " & setType.Fn(CAIRS.Common.Schema.SetType.Fields.GUID))
+            .AddRawSQLText(" INNER JOIN " & setType.TableName & " ON " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID) & " = " & setType.Fn(CAIRS.Common.Schema.SetTypeGUID.Fields.GUID))
             ' The raw text is concatenated directly, so the spaces around WHERE and AND keep
             ' the generated SQL from running words together.
             .AddRawSQLText(" WHERE ")
@@ -125,7 +125,7 @@ Partial Public Class SwitchSync
             .AddRawSQLText(" AND ")
             ' Only set types whose CategoryType is Feature are returned. The enum is sent as
             ' Int32, so its underlying value must match the value stored in the column.
-            .AddSQLExpression(setType.Fn(CAIRS.Common.Schema.SetType.Fields.CategoryType, False), " = ", CAIRS.Common.Schema.SetType.CategoryType.Feature, DbType.Int32)
+            .AddSQLExpression(setType.Fn(CAIRS.Common.Schema.SetType.Fields.Set_Category, False), " = ", CAIRS.Common.Schema.SetType.Set_Category.Feature, DbType.Int32)
             Return .BuildDbCommand()
         End With
     End Function
@@ -273,7 +273,7 @@ Partial Public Class SwitchSync
             DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.Name, False)) = LCCName
             DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.CosGUID, False)) = cosGUID
             DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.CorGUID, False)) = corGUID
-            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.SetName, False)) = setName
+            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.Set_Name, False)) = setName
 
             ' Adding the row marks it Added, which makes the later Update issue an INSERT. A
             ' row that is filled in but never added to the table would not be written.

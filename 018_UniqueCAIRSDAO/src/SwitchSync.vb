@@ -68,12 +68,12 @@ Partial Public Class SwitchSync
     Private Function Do_CS2100_Sync_PerformPortSync(ByVal p_modelState As ModelState) As Long
         Dim dtPorts As DataTable
         Dim drPorts As DataRow
-        Dim pg As PortGroup
-        Dim pd_Sync As PortDetail
+        Dim pg As Common.Schema.PortGroup
+        Dim pd_Sync As Common.Schema.PortDetail
         Dim groupName As String
         Dim importPortGroupGUID As Guid
         Dim dtPorts_Sync_CairsData As DataTable
-        Dim sW As Switch
+        Dim sW As Common.Schema.Switch
         Dim dtSW_ As DataTable
         Dim drSw As DataRow
         Dim sW_Model As Byte
@@ -96,15 +96,15 @@ Partial Public Class SwitchSync
 
             ''Get Cisco PortGroup for this switch. Table should be set-up with Default PortGroup
             dtPorts = GetPortGroup_SwitchGUID(m_SwitchGUID)
-            pg = New PortGroup
-            pd_Sync = New PortDetail
+            pg = New Common.Schema.PortGroup
+            pd_Sync = New Common.Schema.PortDetail
             ''Make sure there is an "Import" group present - guid needed for added PortDetail table records
             If dtPorts.Rows.Count > 0 Then
                 For Each drPorts In dtPorts.Rows
-                    groupName = drPorts(pg.Fn(PortGroup.Fields.Name))
+                    groupName = drPorts(pg.Fn(Common.Schema.PortGroup.Fields.Port_Group_Name))
                     ' The first group named "Import" is taken.
                     If groupName = "Import" Then
-                        importPortGroupGUID = drPorts(pg.Fn(PortGroup.Fields.GUID))
+                        importPortGroupGUID = drPorts(pg.Fn(Common.Schema.PortGroup.Fields.GUID))
                         Exit For
                     End If
                 Next
@@ -118,13 +118,13 @@ Partial Public Class SwitchSync
             End If
             ''Get the data to compare cleanedDetails to. 
             dtPorts_Sync_CairsData = GetPortDetailsCairsData(dtPorts)
-            sW = New Switch
+            sW = New Common.Schema.Switch
             ''Get Switch model
             dtSW_ = GetSwitch_GUID(m_SwitchGUID)
             ' Only the first switch row returned is read for the model type.
             If dtSW_.Rows.Count > 0 Then
                 drSw = dtSW_.Rows(0)
-                sW_Model = CType(drSw(sW.Fn(Switch.Fields.ModelType)), Byte)
+                sW_Model = CType(drSw(sW.Fn(Common.Schema.Switch.Fields.ModelType)), Byte)
             Else
                 ' The switch is checked before the old sync rows are deleted, so an unknown
                 ' switch leaves its previous rows in place.
@@ -154,9 +154,9 @@ Partial Public Class SwitchSync
             If dtPorts_Sync_CairsData.Rows.Count > 0 Then
                 For Each drPorts_Sync_CairsData In dtPorts_Sync_CairsData.Rows
                     Dim pDetailsName As String
-                    pDetailsName = drPorts_Sync_CairsData(pd_Sync.Fn(PortDetail.Fields.Name))
-                    portCardType = CByte(drPorts_Sync_CairsData(pd_Sync.Fn(PortDetail.Fields.CardType)))
-                    startOp = drPorts_Sync_CairsData(pd_Sync.Fn(PortDetail.Fields.StartOption))
+                    pDetailsName = drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Name))
+                    portCardType = CByte(drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Card_Type)))
+                    startOp = drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Start_Option))
 
                     If dtPortDumpData.Rows.Count > 0 Then
                         portSentToQueuetoProcess = False
@@ -223,14 +223,14 @@ Partial Public Class SwitchSync
                     If dtPorts_Sync_CairsData.Rows.Count > 0 Then
                         portSentToQueuetoProcess = False
                         portMatchFound = False
-                        findFilter = String.Concat("[", PortDetail.Fields.Name.ToString, "]= '", ciscoPortName.ToString, "'")
+                        findFilter = String.Concat("[", Common.Schema.PortDetail.Fields.Name.ToString, "]= '", ciscoPortName.ToString, "'")
                         dtdd = dtPorts_Sync_CairsData.Select(findFilter)
 
                         If dtdd.Length > 0 Then
                             portSentToQueuetoProcess = True
                             ' Only the first stored port with this name is compared.
-                            portCardType = dtdd(0)(pd_Sync.Fn(PortDetail.Fields.CardType))
-                            startOp = dtdd(0)(pd_Sync.Fn(PortDetail.Fields.StartOption))
+                            portCardType = dtdd(0)(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Card_Type))
+                            startOp = dtdd(0)(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Start_Option))
                             ' Card type and start option must both match for the port to count
                             ' as in sync. The name already matched through the filter.
                             If portCardType = ciscoCardType And startOp = ciscoStartOp Then
@@ -321,7 +321,7 @@ Partial Public Class SwitchSync
         Dim switchGuid As Guid = p_modelState.HashTable.Item("GUID")
 
         'Create Search Group
-        Dim g As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AndOp)
+        Dim g As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         g.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.SwitchGUID.ToString, _
                 "=", _
                 switchGuid, _
@@ -331,7 +331,7 @@ Partial Public Class SwitchSync
 
         ' This OR group matches both false and NULL, so ports missing from the dump appear
         ' alongside mismatches. It is ANDed with the switch filter through AddGroupToSearch.
-        Dim g2 As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OrOp)
+        Dim g2 As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
 
         g2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.InSync.ToString, _
     "=", _
@@ -368,7 +368,7 @@ Partial Public Class SwitchSync
         Dim switchGuid As Guid = p_modelState.HashTable.Item("GUID")
 
         'Create Search Group
-        Dim g As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AndOp)
+        Dim g As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         g.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.SwitchGUID.ToString, _
                 "=", _
                 switchGuid, _
@@ -423,7 +423,7 @@ Partial Public Class SwitchSync
             ''Process multiple ports
             CS2100_SavePortMultipleRecords(p_modelState, dtSwitchSyncDataPort, switchGuid, portGroupGuid)
             ''Notify end of sync process
-            p_modelState.HashTable.Item("StatusCode") = SwitchRequest.ProcessStatus.DataSync_End_Success
+            p_modelState.HashTable.Item("StatusCode") = Common.Schema.SwitchRequest.ProcessStatus.DataSync_End_Success
 
             SaveDataSyncLog(p_modelState, switchGuid, dtSwitchSyncDataPort.Rows.Count, enteredCount)
         End If
@@ -436,7 +436,7 @@ Partial Public Class SwitchSync
 
         Dim switchSyncCiscoDataPort As SwitchSync_CS2100_Port = New SwitchSync_CS2100_Port
         Dim drCleanDetailsRecord As DataRow
-        Dim dpd As PortDetail = New PortDetail
+        Dim dpd As Common.Schema.PortDetail = New PortDetail
         Dim dtPortGroups As DataTable = GetPortGroup_SwitchGUID(switchGUID)
         Dim dtCairsDataPort As DataTable = GetPortDetailsCairsData(dtPortGroups)
         Dim drPortDetailCisco, drPortDetails As DataRow
@@ -461,42 +461,42 @@ Partial Public Class SwitchSync
             ' This is a linear search by name. The first stored port with that name is
             ' updated, and later duplicates are left as they are.
             For Each drPortDetailCisco In dtCairsDataPort.Rows
-                pdRecord = drPortDetailCisco(dpd.Fn(PortDetail.Fields.Name))
+                pdRecord = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Name))
 
                 ''access row where cleanPort = dataPort
                 If cleanportName = pdRecord Then
                     PDC_Match = True
                     ' Rows from the first sync pass carry the stored values in NewCardType and
                     ' NewPortStart, so applying them writes the same values back.
-                    drPortDetailCisco(dpd.Fn(PortDetail.Fields.CardType)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewCardType))
-                    drPortDetailCisco(dpd.Fn(PortDetail.Fields.StartOption)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart))
+                    drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewCardType))
+                    drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart))
 
-                    Dim pdName As String = drPortDetailCisco(dpd.Fn(PortDetail.Fields.Name))
+                    Dim pdName As String = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Name))
 
                     Dim pdCardNames As String
-                    Dim pdCardValue As Integer = drPortDetailCisco(dpd.Fn(PortDetail.Fields.CardType))
+                    Dim pdCardValue As Integer = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type))
                     ' Enum.GetNames returns the names ordered by value, and the stored number
                     ' is used as a position in that list. The name is right only while
                     ' PortDetail.CardType is numbered 0, 1, 2 and so on without gaps, and a
                     ' value past the last member throws IndexOutOfRangeException.
                     pdCardNames = System.Enum.GetNames(GetType(PortDetail.CardType)).GetValue(pdCardValue).ToString
 
-                    Dim pdStartOp As String = drPortDetailCisco(dpd.Fn(PortDetail.Fields.StartOption))
+                    Dim pdStartOp As String = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option))
 
                     Dim pdstartOpName As String
                     ' The StartType column holds a PortDetail.StartOption value (new rows get
                     ' StartOption.UserDefined below), so it is looked up in that enum. The
                     ' StartOption column is read as text and logged unchanged.
-                    Dim pdstartOpValue As Integer = drPortDetailCisco(dpd.Fn(PortDetail.Fields.StartType))
+                    Dim pdstartOpValue As Integer = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.StartType))
                     pdstartOpName = System.Enum.GetNames(GetType(PortDetail.StartOption)).GetValue(pdstartOpValue).ToString
 
-                    Dim tempLock As Boolean = drPortDetailCisco(dpd.Fn(PortDetail.Fields.IsLocked))
+                    Dim tempLock As Boolean = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.IsLocked))
 
-                    s = PortDetail.Fields.Name.ToString & " = " & pdName
-                    s &= ", " & PortDetail.Fields.CardType.ToString & " = " & pdCardNames
-                    s &= ", " & PortDetail.Fields.StartOption.ToString & " = " & pdStartOp
-                    s &= ", " & PortDetail.Fields.StartType.ToString & " = " & pdstartOpName
-                    s &= ", " & PortDetail.Fields.IsLocked.ToString & " = " & tempLock.ToString
+                    s = Common.Schema.PortDetail.Fields.Name.ToString & " = " & pdName
+                    s &= ", " & Common.Schema.PortDetail.Fields.Card_Type.ToString & " = " & pdCardNames
+                    s &= ", " & Common.Schema.PortDetail.Fields.Start_Option.ToString & " = " & pdStartOp
+                    s &= ", " & Common.Schema.PortDetail.Fields.StartType.ToString & " = " & pdstartOpName
+                    s &= ", " & Common.Schema.PortDetail.Fields.IsLocked.ToString & " = " & tempLock.ToString
 
                     Exit For
                 End If
@@ -507,34 +507,34 @@ Partial Public Class SwitchSync
                 ' A port named in the sync table but not stored is added to the given port
                 ' group as user defined and unlocked.
                 drPortDetails = dtCairsDataPort.NewRow()
-                drPortDetails(dpd.Fn(PortDetail.Fields.GUID)) = System.Guid.NewGuid
-                drPortDetails(dpd.Fn(PortDetail.Fields.PortGroupGUID)) = portGroupGUID
-                drPortDetails(dpd.Fn(PortDetail.Fields.Name)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName))
-                drPortDetails(dpd.Fn(PortDetail.Fields.CardType)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewCardType))
-                drPortDetails(dpd.Fn(PortDetail.Fields.StartOption)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart))
-                drPortDetails(dpd.Fn(PortDetail.Fields.StartType)) = PortDetail.StartOption.UserDefined
-                drPortDetails(dpd.Fn(PortDetail.Fields.IsLocked)) = False
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.GUID)) = System.Guid.NewGuid
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID)) = portGroupGUID
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Name)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName))
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewCardType))
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart))
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.StartType)) = Common.Schema.PortDetail.StartOption.UserDefined
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.IsLocked)) = False
                 dtCairsDataPort.Rows.Add(drPortDetails)
 
-                Dim pdName As String = drPortDetails(dpd.Fn(PortDetail.Fields.Name))
+                Dim pdName As String = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Name))
 
                 Dim pdCardNames As String
-                Dim pdCardValue As Integer = drPortDetails(dpd.Fn(PortDetail.Fields.CardType))
+                Dim pdCardValue As Integer = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type))
                 pdCardNames = System.Enum.GetNames(GetType(PortDetail.CardType)).GetValue(pdCardValue).ToString
 
-                Dim pdStartOp As String = drPortDetails(dpd.Fn(PortDetail.Fields.StartOption))
+                Dim pdStartOp As String = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option))
 
                 Dim pdstartOpName As String
-                Dim pdstartOpValue As Integer = drPortDetails(dpd.Fn(PortDetail.Fields.StartType))
+                Dim pdstartOpValue As Integer = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.StartType))
                 pdstartOpName = System.Enum.GetNames(GetType(PortDetail.StartOption)).GetValue(pdstartOpValue).ToString
 
-                Dim tempLock As Boolean = drPortDetails(dpd.Fn(PortDetail.Fields.IsLocked))
+                Dim tempLock As Boolean = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.IsLocked))
 
-                s = PortDetail.Fields.Name.ToString & " = " & pdName
-                s &= ", " & PortDetail.Fields.CardType.ToString & " = " & pdCardNames
-                s &= ", " & PortDetail.Fields.StartOption.ToString & " = " & pdStartOp
-                s &= ", " & PortDetail.Fields.StartType.ToString & " = " & pdstartOpName
-                s &= ", " & PortDetail.Fields.IsLocked.ToString & " = " & tempLock.ToString
+                s = Common.Schema.PortDetail.Fields.Name.ToString & " = " & pdName
+                s &= ", " & Common.Schema.PortDetail.Fields.Card_Type.ToString & " = " & pdCardNames
+                s &= ", " & Common.Schema.PortDetail.Fields.Start_Option.ToString & " = " & pdStartOp
+                s &= ", " & Common.Schema.PortDetail.Fields.StartType.ToString & " = " & pdstartOpName
+                s &= ", " & Common.Schema.PortDetail.Fields.IsLocked.ToString & " = " & tempLock.ToString
 
             End If
 
@@ -548,7 +548,7 @@ Partial Public Class SwitchSync
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.PortAction)) = portAction
             ' LogDate takes local time from Now.
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.LogDate)) = Now
-            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.Username)) = portChanges_UserName.UserName
+            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.User_Name)) = portChanges_UserName.UserName
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.Details)) = s
             dtssiDatalog_Blank.Rows.Add(drssiLog_Blank)
 

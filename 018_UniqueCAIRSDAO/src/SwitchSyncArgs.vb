@@ -8,13 +8,13 @@ Imports Unique.DTO.Table.SwitchSyncAdvancedInstance
 Imports Unique.Utilities.Search
 
 Public Class SwitchSyncArgs
-    Public ReportType As SwitchSyncAction
+    Public ReportType As DTO.Table.SwitchSyncProject.SwitchSyncAction
     Public ReportData As DataTable
     Public SyncProjectGuid As Guid
     Public SwitchGuid As Guid
     Public SwitchType As Int32
     Public AutoUpdate As Boolean
-    Public CompType As Schema.SwitchSyncProject.ComparisonType
+    Public CompType As DTO.Table.SwitchSyncProject.ComparisonType
 
     Public SyncLogGuid As Guid
     Public DumpRange As String

@@ -287,10 +287,10 @@ Partial Public Class SwitchSync
         ''' </summary>
         Private Function GetExpansionModule(expName As String, switchType As Integer) As Guid
             Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(BaseDaoHelper)
-            sqlBuilder.AddRawSQLText("SELECT " & CAIRS.Common.Schema.ExpansionModule.Fields.ExpansionModuleGUID.ToString & " FROM ExpansionModule WHERE ")
+            sqlBuilder.AddRawSQLText("SELECT " & CAIRS.Common.Schema.ExpansionModule.Fields.GUID.ToString & " FROM ExpansionModule WHERE ")
             sqlBuilder.AddSQLExpression(CAIRS.Common.Schema.ExpansionModule.Fields.Name.ToString, "=", expName, DbType.String)
             sqlBuilder.AddRawSQLText(" AND ")
-            sqlBuilder.AddSQLExpression(CAIRS.Common.Schema.ExpansionModule.Fields.SwitchType.ToString, "=", switchType, DbType.Int32)
+            sqlBuilder.AddSQLExpression(CAIRS.Common.Schema.ExpansionModule.Fields.Switch_Type.ToString, "=", switchType, DbType.Int32)
             Dim retVal = BaseDaoHelper.DB.ExecuteScalar(sqlBuilder.BuildDbCommand(True))
             If retVal Is DBNull.Value OrElse retVal Is Nothing Then
                 ' In a function returning Guid, Return Nothing yields Guid.Empty, which

@@ -51,7 +51,7 @@ Public Class SwitchSyncHistory
     ''' </summary>
     Private Sub SelectForScheduleMain(p_modelState As ModelState)
         Dim schedGuid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
-        Dim lastRuntimeDto = DAODataCommand.CommonQuery(Of DTOBasic).TrySingle(schedGuid, DTOBasic.Fields.SwitchSyncScheduleGUID)
+        Dim lastRuntimeDto = DAODataCommand.CommonQuery(Of DTOBasic).TrySingle(schedGuid, SchemaDef.FdSwitchSyncScheduleGUID)
         ' A schedule with no last-runtime row is reported as an information message rather
         ' than returning an empty select.
         If lastRuntimeDto Is Nothing Then Throw New InformationMessageException("There is no sync history for this schedule.")

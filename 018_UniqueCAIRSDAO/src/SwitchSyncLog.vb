@@ -147,7 +147,7 @@ Public Class SwitchSyncLog
 			End If
 
 			'call base list (with default searches etc)
-			Dim SearchGroup As New Group(SearchOperator.AND_WITH)
+			Dim SearchGroup As New Group(SearchOperator.[AND])
 
 			' Lists only the log whose SwitchSyncLogGUID equals the GUID item.
 			SearchGroup.AddItemToSearch(New Item( _
@@ -157,7 +157,7 @@ Public Class SwitchSyncLog
 			System.Data.DbType.Guid))
 
 
-			Dim list As DataSet = MyBase.DoList_WithSearch(p_modelState, SearchGroup, Nothing)
+			Dim list As DataSet = MyBase.DoList_WithSearch(p_modelState, SearchGroup)
 			p_modelState.HashTable.Add("DataSet", list)
 
 		Finally

@@ -25,7 +25,7 @@ Public Class SwitchSyncLog_EWSD
 
         _s.SourceSchema = New Common.Schema.SwitchSyncLog_EWSD
 
-        _s.PrimaryKeyName = Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchSyncLogGUID.ToString
+        _s.PrimaryKeyName = Common.Schema.SwitchSyncLog_EWSD.Fields.GUID.ToString
 
         _s.Displays.InsertUpdate = "SwitchSyncLog_EWSD.InsertUpdate"
         _s.Displays.List = "SwitchSyncLog_EWSD.List"
@@ -48,7 +48,7 @@ Public Class SwitchSyncLog_EWSD
         Dim _txt As String
 
         ' Newest entries come first in lists.
-        _txt = " ORDER BY " & Common.Schema.SwitchSyncLog_EWSD.Fields.CreatedDate.ToString & " DESC "
+        _txt = " ORDER BY " & Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString & " DESC "
 
         Return _txt
     End Function
@@ -108,7 +108,7 @@ Public Class SwitchSyncLog_EWSD
 
         _cmdBldr = New DAOHelper.DAOCommandBuilder(_helper)
 
-        _cmdBldr.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncLog_EWSD.Fields.CreatedDate.ToString & " " & _
+        _cmdBldr.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString & " " & _
                                "FROM SwitchSyncLog_EWSD " & _
                                "WHERE ")
 
@@ -118,7 +118,7 @@ Public Class SwitchSyncLog_EWSD
 
         _cmdBldr.AddSQLExpression(Common.Schema.SwitchSyncLog_EWSD.Fields.isMLNReport.ToString, "=", _reportType, DbType.Int32)
 
-        _cmdBldr.AddRawSQLText(" ORDER BY " & Common.Schema.SwitchSyncLog_EWSD.Fields.CreatedDate.ToString & " DESC")
+        _cmdBldr.AddRawSQLText(" ORDER BY " & Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString & " DESC")
 
         ' With the DESC order, the first value returned is the newest date. If no row matches,
         ' Nothing converts to DateTime.MinValue.

@@ -11,7 +11,7 @@ Public Class SwitchSyncModelHelper
     Public Sub New(p_modelState As Utilities.ModelState)
         MyBase.New(p_modelState)
     End Sub
-    Public ReadOnly Property SwitchSyncReportType() As Common.Schema.SwitchSyncProject.SwitchSyncAction
+    Public ReadOnly Property SwitchSyncReportType() As DTO.Table.SwitchSyncProject.SwitchSyncAction
         Get
             ' The stored value goes through CInt and then to the enum. SyncType does the same with
             ' its own key.
@@ -58,7 +58,7 @@ Public Class SwitchSyncModelHelper
         End Get
     End Property
 
-    Public ReadOnly Property SyncType() As Common.Schema.SwitchSyncProject.SwitchSyncAction
+    Public ReadOnly Property SyncType() As DTO.Table.SwitchSyncProject.SwitchSyncAction
         Get
             Return CInt(GetRequiredValue("SyncType", Nothing))
         End Get

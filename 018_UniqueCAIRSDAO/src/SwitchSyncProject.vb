@@ -105,7 +105,7 @@ Public Class SwitchSyncProject
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
 
         ' The delete and the inserts share one connection manager.
-        Using cnx As Root.DAOCore.IConnectionManager = Root.DAOCore.DAOFactory.CreateGeneralConnectionManager(Nothing)
+        Using cnx As Root.DAOCore.IConnectionManager = Root.DAOCore.DAOFactory.CreateGeneralConnectionManager()
             ' Runs before the inserts so the saved defaults are replaced rather than added to.
             Me.DeleteCurrentDefaults(projGuid, cnx)
 
@@ -203,7 +203,7 @@ Public Class SwitchSyncProject
         Return CInt(helper.DB.ExecuteScalar(cb.BuildDbCommand(True)))
     End Function
 
-    Public Function GetProjectSyncAction(projectGuid As Guid) As Schema.SwitchSyncProject.SwitchSyncAction
+    Public Function GetProjectSyncAction(projectGuid As Guid) As DTO.Table.SwitchSyncProject.SwitchSyncAction
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cb As New DAOHelper.DAOCommandBuilder(helper)
         cb.AddRawSQLText("SELECT " & Schema.SwitchSyncProject.Fields.SwitchSyncAction.ToString &
@@ -214,7 +214,7 @@ Public Class SwitchSyncProject
         ' No matching row and a null value are both reported as an ArgumentException.
         If retVal Is Nothing OrElse retVal Is DBNull.Value Then Throw New ArgumentException("Unable to determine the sync action for this project")
 
-        Return CType(retVal, Schema.SwitchSyncProject.SwitchSyncAction)
+        Return CType(retVal, DTO.Table.SwitchSyncProject.SwitchSyncAction)
     End Function
 
 

@@ -28,7 +28,7 @@ Partial Public Class SwitchSync
             If dtSwitch.Rows.Count > 0 Then
                 drSwitch = dtSwitch.Rows(0)
                 ' The switch type read here selects which dump data is fetched below.
-                switchType = CByte(drSwitch.Item(sw.Fn(Unique.CAIRS.Common.Schema.Switch.Fields.SwitchType, False)))
+                switchType = CByte(drSwitch.Item(sw.Fn(Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Type, False)))
             Else
                 p_modelState.HashTable.Add("ErrorMsg", "Switch not found.")
                 Throw New UniqueException("Switch not Found.")
@@ -88,10 +88,10 @@ Partial Public Class SwitchSync
 
                     ' A null directory number is stored as an empty extension; other values
                     ' are trimmed.
-                    If drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.DirectoryNumber)) Is DBNull.Value Then
+                    If drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.Directory_Number)) Is DBNull.Value Then
                         LCMD_CAIRS = String.Empty
                     Else
-                        LCMD_CAIRS = Trim(drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.DirectoryNumber)))
+                        LCMD_CAIRS = Trim(drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.Directory_Number)))
                     End If
 
                     tmpHgid = hgGuid
@@ -189,10 +189,10 @@ Partial Public Class SwitchSync
                         If drFound.Length > 0 Then
                             matched = True
                             LCMD = drFound(0).Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.LCMD))
-                            If drFound(0).Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.DirectoryNumber)) Is DBNull.Value Then
+                            If drFound(0).Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.Directory_Number)) Is DBNull.Value Then
                                 LCMD_CAIRS = ""
                             Else
-                                LCMD_CAIRS = Trim(drFound(0).Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.DirectoryNumber)))
+                                LCMD_CAIRS = Trim(drFound(0).Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.Directory_Number)))
                             End If
                             'Extension check
                             If InStrRev(LCMD_SD, LCMD) > 0 Then
@@ -371,7 +371,7 @@ Partial Public Class SwitchSync
             End If
         Else
             Dim dr As DataRow = dtNumberPlanListing_SwitchGUID_DirNum.Rows(0)
-            NumberPlanListingguid = dr.Item(objNumberPlanListing.Fn(NumberPlanListing.Fields.NumberPlanListingcol, False))
+            NumberPlanListingguid = dr.Item(objNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.NumberPlanListingcol, False))
         End If
 
         Dim dtDirectoryLine_NumberPlanListing As DataTable
@@ -381,10 +381,10 @@ Partial Public Class SwitchSync
         ' reference.
         dtDirectoryLine_NumberPlanListing = Me.GetDirectoryLine_NumberPlanListingGUID_PrimaryListedCommand(NumberPlanListingguid)
         If dtDirectoryLine_NumberPlanListing.Rows.Count > 0 Then
-            Dim objDirectoryLine As New DirectoryLine
+            Dim objDirectoryLine As New Common.Schema.DirectoryLine
 
             Dim dirLineRow As DataRow = dtDirectoryLine_NumberPlanListing.Rows(0)
-            DirectoryuidGuid = dirLineRow.Item(objDirectoryLine.Fn(DirectoryLine.Fields.DirectoryLineuid, False))
+            DirectoryuidGuid = dirLineRow.Item(objDirectoryLine.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineuid, False))
         Else
             If importMultiRec Then
                 multiErrMsg = "Cannot assign Hunt Groups; Directory Numbers not assigned"
@@ -396,23 +396,23 @@ Partial Public Class SwitchSync
 
         Dim dirSwitchHuntGroup As DataTable
         dirSwitchHuntGroup = GetSwitchHuntGroup_HuntGroupName_SwitchGUID(hgid, switchGUID)
-        Dim objSwitchHuntGroup As New SwitchHuntGroup
+        Dim objSwitchHuntGroup As New Common.Schema.SwitchHuntGroup
         Dim dtSwitchHuntGroupMember As New DataTable
         Dim DirectoryHuntGroupGUID As Guid
-        Dim objSwitchHuntGroupMember As New SwitchHuntGroupMember
+        Dim objSwitchHuntGroupMember As New Common.Schema.SwitchHuntGroupMember
         Dim drHuntGroup As DataRow
         Dim drHuntGroupMember As DataRow
 
         ' An existing group gets the new member appended unless its position is already taken.
         If dirSwitchHuntGroup.Rows.Count > 0 Then
             drHuntGroup = dirSwitchHuntGroup.Rows(0)
-            DirectoryHuntGroupGUID = drHuntGroup.Item(objSwitchHuntGroup.Fn(SwitchHuntGroup.Fields.DirectoryHuntGroupGUID, False))
+            DirectoryHuntGroupGUID = drHuntGroup.Item(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.DirectoryHuntGroupGUID, False))
             dtSwitchHuntGroupMember = GetSwitchHuntGroupMember_directoryHuntGroupGUID(DirectoryHuntGroupGUID)
 
             If dtSwitchHuntGroupMember.Rows.Count > 0 Then
                 Dim memberPresent As Boolean = False
                 For Each drHuntGroupMember In dtSwitchHuntGroupMember.Rows
-                    Dim tmpPosition As Integer = drHuntGroupMember.Item(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position, False))
+                    Dim tmpPosition As Integer = drHuntGroupMember.Item(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False))
                     ' An existing member at the same position means the comparison and the
                     ' stored data disagree, so nothing is written.
                     If tmpPosition = LNO Then
@@ -455,10 +455,10 @@ Partial Public Class SwitchSync
                         End If
                     End If
                     drHuntGroupMember = dtSwitchHuntGroupMember.NewRow
-                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
-                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
-                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
-                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position, False)) = LNO
+                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
+                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
+                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
+                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False)) = LNO
                     dtSwitchHuntGroupMember.Rows.Add(drHuntGroupMember)
                     Me.UpdateSwitchHuntGroupMemberTable(dtSwitchHuntGroupMember)
                     returnVal = True
@@ -467,10 +467,10 @@ Partial Public Class SwitchSync
                 ' A group with no members takes the new member at any position and keeps the
                 ' directory line uid. No device lookup runs on this path.
                 drHuntGroupMember = dtSwitchHuntGroupMember.NewRow
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position, False)) = LNO
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False)) = LNO
                 dtSwitchHuntGroupMember.Rows.Add(drHuntGroupMember)
                 Me.UpdateSwitchHuntGroupMemberTable(dtSwitchHuntGroupMember)
                 returnVal = True
@@ -480,11 +480,11 @@ Partial Public Class SwitchSync
             If LNO = 1 Then
                 drHuntGroup = dirSwitchHuntGroup.NewRow
                 DirectoryHuntGroupGUID = Guid.NewGuid
-                drHuntGroup(objSwitchHuntGroup.Fn(SwitchHuntGroup.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
-                drHuntGroup(objSwitchHuntGroup.Fn(SwitchHuntGroup.Fields.DirectoryUidGUID, False)) = DirectoryuidGuid
-                drHuntGroup(objSwitchHuntGroup.Fn(SwitchHuntGroup.Fields.SwitchGUID, False)) = switchGUID
-                drHuntGroup(objSwitchHuntGroup.Fn(SwitchHuntGroup.Fields.HuntGroupName, False)) = hgid
-                drHuntGroup(objSwitchHuntGroup.Fn(SwitchHuntGroup.Fields.InSync, False)) = 1
+                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
+                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.DirectoryUidGUID, False)) = DirectoryuidGuid
+                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.SwitchGUID, False)) = switchGUID
+                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Name, False)) = hgid
+                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.InSync, False)) = 1
                 dirSwitchHuntGroup.Rows.Add(drHuntGroup)
                 ' The group row is saved before the member row that carries its
                 ' DirectoryHuntGroupGUID.
@@ -493,10 +493,10 @@ Partial Public Class SwitchSync
                 'Create hunt group member
                 dtSwitchHuntGroupMember = Me.GetSwitchHuntGroupMember_Blank
                 drHuntGroupMember = dtSwitchHuntGroupMember.NewRow
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(SwitchHuntGroupMember.Fields.Position, False)) = LNO
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False)) = LNO
                 dtSwitchHuntGroupMember.Rows.Add(drHuntGroupMember)
                 Me.UpdateSwitchHuntGroupMemberTable(dtSwitchHuntGroupMember)
                 returnVal = True

@@ -21,7 +21,7 @@ Partial Public Class SwitchSync
         Dim newSwitchReportsEWSDSetDevice As New SwitchReports_EWSD_SetDevice
 
         Dim dt As DataTable
-        Dim newSwitchLineClassCode As New SwitchLineClassCode
+        Dim newSwitchLineClassCode As New Common.Schema.SwitchLineClassCode
 
         Dim switchLineClassCodeGUID As Guid
         Dim CODGUID As Guid
@@ -48,9 +48,9 @@ Partial Public Class SwitchSync
                     ' The GUIDs are assigned only inside the non-blank branch, so a row with a
                     ' blank code keeps its columns as they were rather than taking the
                     ' previous row's GUIDs.
-                    switchLineClassCodeGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(SwitchLineClassCode.Fields.GUID)), Guid)
-                    cLOSGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(SwitchLineClassCode.Fields.ClassOfServiceGUID)), Guid)
-                    CODGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(SwitchLineClassCode.Fields.ClassOfRestrictionGUID)), Guid)
+                    switchLineClassCodeGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(Common.Schema.SwitchLineClassCode.Fields.GUID)), Guid)
+                    cLOSGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID)), Guid)
+                    CODGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfRestrictionGUID)), Guid)
                 Else
                     ' The class of service and class of restriction are resolved first because
                     ' the new line class code is created with both GUIDs.
@@ -78,9 +78,9 @@ Partial Public Class SwitchSync
                 dt = GetSwitchLineClassCode_SwitchGUID_LCC(switchGUID, dataLineClassCode)
 
                 If dt.Rows.Count <> 0 Then
-                    dataSwitchLineClassCodeGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(SwitchLineClassCode.Fields.GUID)), Guid)
-                    dataCLOSGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(SwitchLineClassCode.Fields.ClassOfServiceGUID)), Guid)
-                    dataCODGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(SwitchLineClassCode.Fields.ClassOfRestrictionGUID)), Guid)
+                    dataSwitchLineClassCodeGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(Common.Schema.SwitchLineClassCode.Fields.GUID)), Guid)
+                    dataCLOSGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID)), Guid)
+                    dataCODGUID = CType(dt.Rows(0)(newSwitchLineClassCode.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfRestrictionGUID)), Guid)
                 Else
                     dataCLOSGUID = GetSwitchClassOfServiceOrCreate(switchGUID, dataLineClassCode)
                     dataCODGUID = GetSwitchClassOfRestrictionOrCreate(switchGUID, dataLineClassCode)
@@ -140,7 +140,7 @@ Partial Public Class SwitchSync
                 Dim r As DataRow = dtData.Rows(0)
                 remoteDNSync = CType(p_modelState.HashTable("remoteDNSync"), Boolean)
                 If remoteDNSync Then
-                    Dim DN As String = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber)), String)
+                    Dim DN As String = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)), String)
                     ' The remote branch logs only the directory number, under the
                     ' RemoteDirectoryNumber label, and never adds the "DELETED RECORD: "
                     ' prefix.
@@ -150,7 +150,7 @@ Partial Public Class SwitchSync
                     ' Only the columns below that are checked for DBNull may be null.
                     Dim siteGUID As Guid = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SiteGUID)), Guid)
                     Dim siteType As String = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SiteType)), String)
-                    Dim DN As String = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber)), String)
+                    Dim DN As String = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)), String)
                     Dim setTemplateGUID As Guid = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SetTemplateGUID)), Guid)
                     Dim setTypeGUID As Guid = GetSetTypeFromSetTemplate(setTemplateGUID)
                     Dim rebootPriority As Byte = CType(r(dtSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.RebootPriority)), Byte)
@@ -185,7 +185,7 @@ Partial Public Class SwitchSync
                     Dim setTypeName As String = "" ' Initialized with empty to avoid warning
                     If dtSetType.Rows.Count > 0 Then
                         Dim rSetType As DataRow = dtSetType.Rows(0)
-                        setTypeName = CType(rSetType(newSetType.Fn(Schema.SetType.Fields.Name)), String)
+                        setTypeName = CType(rSetType(newSetType.Fn(Schema.SetType.Fields.Set_Type_Name)), String)
                     End If
 
                     Dim dtSetTemplate As DataTable = GetSetTemplate_GUID(setTemplateGUID)
@@ -210,8 +210,8 @@ Partial Public Class SwitchSync
                     End If
                     l_message = l_message & Schema.Site.Fields.SiteConcatenated.ToString() & " = " & siteName
                     l_message = l_message & ", " & Schema.View.SwitchSyncNSetDeviceList.Fields.SiteType.ToString() & " = " & siteType
-                    l_message = l_message & ", " & Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryNumber.ToString() & " = " & DN
-                    l_message = l_message & ", " & Schema.SetType.Fields.Name.ToString() & " = " & setTypeName
+                    l_message = l_message & ", " & Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number.ToString() & " = " & DN
+                    l_message = l_message & ", " & Schema.SetType.Fields.Set_Type_Name.ToString() & " = " & setTypeName
                     l_message = l_message & ", " & Schema.SetTemplate.Fields.Name.ToString() & " = " & setTemplateName
                     ' The pairs up to here are always written, in this fixed order. Reboot
                     ' priority is written as a number, e.g. "RebootPriority = 3".
@@ -242,9 +242,9 @@ Partial Public Class SwitchSync
                 ' These port columns are converted directly, so a DBNull in any of them
                 ' throws.
                 Dim shelfDescription As String = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.ShelfDescription)), String)
-                Dim cardType As Integer = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.CardType)), Integer)
+                Dim cardType As Integer = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.Card_Type)), Integer)
                 Dim modulePortDescription As String = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.ModulePortDescription)), String)
-                Dim startOption As Integer = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.StartOption)), Integer)
+                Dim startOption As Integer = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.Start_Option)), Integer)
                 Dim continuity As Boolean = CType(r(newPortDetail.Fn(Schema.PortDetail.Fields.Continuity)), Boolean)
                 If delete Then
                     l_message = "DELETED RECORD: "
@@ -256,13 +256,13 @@ Partial Public Class SwitchSync
                 ' while the members are numbered 0, 1, 2 and so on without gaps. For example,
                 ' card type 2 gives the third name. A value past the last position throws.
                 Dim modelTypeName As String = [Enum].GetNames(GetType(Schema.PortDetail.CardType)).GetValue(modelIntVal).ToString()
-                l_message = l_message & ", " & Schema.PortDetail.Fields.CardType.ToString() & " = " & modelTypeName
+                l_message = l_message & ", " & Schema.PortDetail.Fields.Card_Type.ToString() & " = " & modelTypeName
                 l_message = l_message & ", " & Schema.PortDetail.Fields.ModulePortDescription.ToString() & " = " & modulePortDescription
                 Dim typeIntVal As Integer = startOption
                 ' Same position lookup as the card type: the start option must fall within 0
                 ' to the member count minus one, or the call throws.
                 Dim typeStatusName As String = [Enum].GetNames(GetType(Schema.PortDetail.StartOption)).GetValue(typeIntVal).ToString()
-                l_message = l_message & ", " & Schema.PortDetail.Fields.StartOption.ToString() & " = " & typeStatusName
+                l_message = l_message & ", " & Schema.PortDetail.Fields.Start_Option.ToString() & " = " & typeStatusName
                 l_message = l_message & ", " & Schema.PortDetail.Fields.Continuity.ToString() & " = " & CStr(continuity)
 
                 ' Key features
@@ -284,7 +284,7 @@ Partial Public Class SwitchSync
                 l_message = l_message & ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.SlotNumber.ToString() & " = " & CStr(m_SlotNumber)
                 ' The button type is not read from the row. Every key feature entry is logged
                 ' with the Feature button type.
-                l_message = l_message & ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonType.ToString() & " = " & Unique.DTO.Table.SetTypeButton.ButtonType.Feature.ToString()
+                l_message = l_message & ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.Button_Type.ToString() & " = " & Unique.DTO.Table.SetTypeButton.ButtonType.Feature.ToString()
                 l_message = l_message & ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.KeyDescription.ToString() & " = " & m_KeyDescription
                 l_message = l_message & ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.FeatureActivation.ToString() & " = " & m_FeatureActivation
                 l_message = l_message & ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.Continuity.ToString() & " = " & CStr(m_Continuity)
@@ -297,7 +297,7 @@ Partial Public Class SwitchSync
                 Dim r As DataRow = dtData.Rows(0)
                 ' A DBNull in any hunt group column, including the password, throws on
                 ' conversion.
-                Dim DN As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.DirectoryNumber)), String)
+                Dim DN As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
                 Dim positionNumber As Integer = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.PositionNumber)), Integer)
                 Dim incomingPassword As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.IncomingPassword)), String)
                 Dim name As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Name)), String)
@@ -305,7 +305,7 @@ Partial Public Class SwitchSync
                 If delete Then
                     l_message = "DELETED RECORD: "
                 End If
-                l_message = l_message & Schema.SwitchSync_EWSD_HuntGroup.Fields.DirectoryNumber.ToString() & " = " & DN
+                l_message = l_message & Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number.ToString() & " = " & DN
                 l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.PositionNumber.ToString() & " = " & CStr(positionNumber)
                 ' The password itself is not written to the log
                 l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.IncomingPassword.ToString() & " = " & If(incomingPassword <> "", "********", "")

@@ -168,7 +168,7 @@ Public Class SystemMetadataMain : Inherits DAOBase
 		If parentCategory Is Nothing Then Exit Sub
 
 		Dim parentCategoryEnum = DirectCast(parentCategory, SystemMetadataCategory)
-		If parentCategoryEnum = SystemMetadataCategory.CustomExternalIntegration Then
+		If parentCategoryEnum = SystemMetadataCategory.ExternalIntegration Then
 			Dim extInteg = CustomExternalIntegration.Load(parentKey)
 			p_modelState.HashTable("CustomDTOValue") = extInteg
 		End If

@@ -51,7 +51,7 @@ Public Class SystemSettings
     Protected Overrides Sub DoSelect(ByVal p_modelState As Utilities.ModelState)
 
         Dim ss As New Unique.CAIRS.Common.Schema.SystemSettings
-        Dim Name_field As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Field_Name)
+        Dim Name_field As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)
 
         ' Ticketing_Type is paired with Field_Name as the row key in every lookup, update and
         ' delete of a single row in this class.
@@ -65,9 +65,9 @@ Public Class SystemSettings
             Dim value As String = CType(p_modelState.HashTable(Value_field), String).ToString()
 
             Dim DBuilder As New DisplayBuilderHelper
-            Dim Name_Field_Local As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Field_Name)
+            Dim Name_Field_Local As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)
             Dim Value_Field_Local As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)
-            Dim search As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_OPERATOR)
+            Dim search As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
             search.AddItemToSearch(New Unique.Utilities.Search.Item(Name_Field_Local, "=", Name))
             search.AddItemToSearch(New Unique.Utilities.Search.Item(Value_Field_Local, "=", value))
             Dim ds As DataSet = DBuilder.BuildDisplayDataByUserPrivileges(m_settings.Displays.InsertUpdate,
@@ -161,7 +161,7 @@ Public Class SystemSettings
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
         Dim ss As New Unique.CAIRS.Common.Schema.SystemSettings
         Dim dt As DataTable = ds.Tables(0)
-        Dim name_fied As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Field_Name)
+        Dim name_fied As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)
 
         Dim value_fied As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)
 
@@ -246,7 +246,7 @@ Public Class SystemSettings
         Dim ds As New DataSet
 
 
-        Dim Name As String = CType(p_modelState.HashTable(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Field_Name)), String).ToString()
+        Dim Name As String = CType(p_modelState.HashTable(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)), String).ToString()
         Dim value As String = CType(p_modelState.HashTable(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)), String).ToString()
 
         Dim adapter As DbDataAdapter = dao.GetAdapterWithCommandBuilder()
@@ -257,7 +257,7 @@ Public Class SystemSettings
         selectCommand.AddRawSQLText("SELECT * From " & ss.TableName & " ")
         selectCommand.AddRawSQLText("WHERE ")
 
-        selectCommand.AddSQLExpression(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Field_Name), "=", Name, DbType.String)
+        selectCommand.AddSQLExpression(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name), "=", Name, DbType.String)
 
         selectCommand.AddRawSQLText(" AND ")
 
@@ -331,7 +331,7 @@ Public Class SystemSettings
         selectCommand.AddRawSQLText(" FROM " & schSettings.TableName)
         selectCommand.AddRawSQLText(" WHERE ")
 
-        selectCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Field_Name, False), _
+        selectCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name, False), _
                                        "=", _
                                        settingName, _
                                        DbType.String)
@@ -345,7 +345,7 @@ Public Class SystemSettings
 
         ' Both the name and the Ticketing_Type entries must be present. A missing entry makes
         ' ToString throw before anything is deleted.
-        Dim name As String = p_modelState.HashTable(schSettings.Fn(Common.Schema.SystemSettings.Fields.Field_Name)).ToString
+        Dim name As String = p_modelState.HashTable(schSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)).ToString
         Dim value As String = p_modelState.HashTable(schSettings.Fn(Common.Schema.SystemSettings.Fields.Ticketing_Type)).ToString
 
         Dim dao As New DAOHelper
@@ -362,7 +362,7 @@ Public Class SystemSettings
         updateCommand.AddRawSQLText("DELETE ")
         updateCommand.AddRawSQLText(" FROM " & schSettings.TableName)
         updateCommand.AddRawSQLText(" WHERE ")
-        updateCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Field_Name), "=", name, DbType.String)
+        updateCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name), "=", name, DbType.String)
         updateCommand.AddRawSQLText(" AND ")
         updateCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Ticketing_Type), "=", value, DbType.String)
         adapter.DeleteCommand = updateCommand.BuildDbCommand()
@@ -617,7 +617,7 @@ Public Class SystemSettings
                 ' This builds the single parameter that MenuKey reads and writes at index 0.
                 ' The value given here is replaced before each DeleteFromTable call in
                 ' Do_CleanupUnusedRecords.
-                cmd.AddSQLExpression(m_schProfileMenuAssociation.Fn(Schema.ProfileMenuAssociation.Fields.Menu_Key, False), _
+                cmd.AddSQLExpression(m_schProfileMenuAssociation.Fn(Schema.ProfileMenuAssociation.Fields.MenuKey, False), _
                                     "=", _
                                     "", _
                                     DbType.String)
@@ -684,7 +684,7 @@ Public Class SystemSettings
 
                 ' This builds the single parameter that ActionKey reads and writes at index 0.
                 ' The value given here is replaced before each DeleteFromTable call.
-                cmd.AddSQLExpression(m_schProfileActionAssociation.Fn(Schema.ProfileActionAssociation.Fields.Action_Key, False), _
+                cmd.AddSQLExpression(m_schProfileActionAssociation.Fn(Schema.ProfileActionAssociation.Fields.ActionKey, False), _
                                     "=", _
                                     "", _
                                     DbType.String)
@@ -747,7 +747,7 @@ Public Class SystemSettings
 
                 ' This builds the single parameter that SystemSetting reads and writes at
                 ' index 0. The value given here is replaced before each DeleteFromTable call.
-                cmd.AddSQLExpression(m_schSystemSettings.Fn(Schema.SystemSettings.Fields.Field_Name, False), _
+                cmd.AddSQLExpression(m_schSystemSettings.Fn(Schema.SystemSettings.Fields.Setting_Name, False), _
                                     "=", _
                                     "", _
                                     DbType.String)

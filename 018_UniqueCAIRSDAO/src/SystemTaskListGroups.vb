@@ -30,7 +30,7 @@ Public Class SystemTaskListGroups
 	''' </summary>
 	Private Shared Function Settings() As DAOBaseHelper
 		Dim p As DAOBaseHelper = New DAOBaseHelper(New Common.Actions.SystemTaskListGroups, "SystemTaskListGroups")
-           p.PrimarySortField = Common.Schema.SystemTaskListGroups.Fields.Name.ToString
+           p.PrimarySortField = Common.Schema.SystemTaskListGroups.Fields.Task_Group_Name.ToString
            p.SourceSchema = New Common.Schema.SystemTaskListGroups
 		p.Displays.InsertUpdate = "SystemTaskListGroups.InsertUpdate"
 		p.Displays.List = "SystemTaskListGroups.List"

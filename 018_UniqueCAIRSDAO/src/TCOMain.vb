@@ -23,7 +23,7 @@ Public Class TCOMain
     ''' </summary>
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim lr As New DAOBase.DAOBaseHelper(New CAIRS.Common.Actions.TCOMain, "Telephone Control Officer")
-        lr.PrimarySortField = View.TCOSubMain.Fields.SubscriberID.ToString
+        lr.PrimarySortField = View.TCOSubMain.Fields.SubscriberGUID.ToString
         lr.SourceSchema = New CAIRS.Common.Schema.TCOMain
         lr.Displays.InsertUpdate = "SubscriberManager.InsertUpdate"
         lr.Displays.List = "SubscriberManager.List"
@@ -126,7 +126,7 @@ Public Class TCOMain
         lr_CommandBuilder.AddFromClause()
         ' The left outer join with IS NULL on the association key keeps only groups that have
         ' no billing association. The billing columns in every result row are therefore null.
-        lr_CommandBuilder.AddRawSQLText(SQLLeftOuterJoin(lr_Schema.TableName, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGUID, False), lr_BillingAssocSchema.TableName, lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.TCOGuid, False), True, Nothing))
+        lr_CommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLLeftOuterJoin(lr_Schema.TableName, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGUID, False), lr_BillingAssocSchema.TableName, lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.TCOGuid, False), True, Nothing))
         lr_CommandBuilder.AddWhereClause()
         lr_CommandBuilder.AddSQLExpression(lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.GUID, True), " IS ", DBNull.Value, DbType.Guid)
         Dim lr_Command As System.Data.Common.DbCommand = lr_CommandBuilder.BuildDbCommand(True)
@@ -153,7 +153,7 @@ Public Class TCOMain
         Dim lr_Ds As New DataSet()
         ' VipFlag = False alone would skip rows with a NULL flag, since NULL never equals
         ' False. The OR keeps those rows, so only groups flagged VIP are left out.
-        Dim lr_SearchGroup As New Search.Group(Search.SearchOperator.OrSearchOperator)
+        Dim lr_SearchGroup As New Search.Group(Search.SearchOperator.[OR])
         Dim lr_Item As Search.Item 'need a filter
 
 
@@ -311,7 +311,7 @@ Public Class TCOMain
                 'If so, need to set the guid of lr_newrow
 
                 If lr_Command Is Nothing Then
-                    Dim lr_Group As New Search.Group(Search.SearchOperator.AndSearchOperator)
+                    Dim lr_Group As New Search.Group(Search.SearchOperator.[AND])
                     Dim lr_Item As Search.Item
                     lr_Item = New Search.Item(fnNewManagerGuid, "=", lr_ManagerGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                     lr_Group.AddItemToSearch(lr_Item)

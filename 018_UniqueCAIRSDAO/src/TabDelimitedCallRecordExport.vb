@@ -52,7 +52,7 @@ Friend Class TabDelimitedCallRecordExport
 	Protected Overrides Sub AfterFieldAdded(fieldInfo As FieldReaderInfo)
 		MyBase.AfterFieldAdded(fieldInfo)
 
-		If fieldInfo.FieldName = Me.SchCalls.Fn(CallRecordList.Fields.CallType) Then
+		If fieldInfo.FieldName = Me.SchCalls.Fn(Common.Schema.View.CallRecordList.Fields.Call_Type) Then
 			Me.LstFields.Add(FieldReaderInfo.NewVirtualField(Me.FnTypeOfService))
 		End If
 	End Sub
@@ -76,7 +76,7 @@ Friend Class TabDelimitedCallRecordExport
 		' The call type field is cached so each row reads it without a search. If the reader
 		' has no call type column, the field stays Nothing and the call type reads as empty.
 		For Each fieldInfo In Me.LstFields
-			If fieldInfo.FieldName = Me.SchCalls.Fn(CallRecordList.Fields.CallType) Then
+			If fieldInfo.FieldName = Me.SchCalls.Fn(Common.Schema.View.CallRecordList.Fields.Call_Type) Then
 				Me.CallTypeFieldInfo = fieldInfo
 				Exit For
 			End If
@@ -89,7 +89,7 @@ Friend Class TabDelimitedCallRecordExport
 	''' </summary>
 	Protected Overrides Sub IncrementTotalIfNeeded(exportData As Object, fieldInfo As FieldReaderInfo)
 		Select Case fieldInfo.FieldName
-			Case Me.SchCalls.Fn(CallRecordList.Fields.NetAccountPlanCost), Me.SchCalls.Fn(CallRecordList.Fields.NetAccountSurcharge)
+			Case Me.SchCalls.Fn(Common.Schema.View.CallRecordList.Fields.NetAccountPlanCost), Me.SchCalls.Fn(Common.Schema.View.CallRecordList.Fields.NetAccountSurcharge)
 				If Not ShouldIncludeCurrentCost() Then
 					Return
 				End If
@@ -184,7 +184,7 @@ Friend Class TabDelimitedCallRecordExport
 			sqlBuilder.AddCommaToSQLText()
 			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.TypeOfService))
 			sqlBuilder.AddCommaToSQLText()
-			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.MissionFunded))
+			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Mission_Funded))
 
 			sqlBuilder.AddFromClause()
 			sqlBuilder.AddInnerJoin(Me.SchCallType.TableName(),
@@ -202,7 +202,7 @@ Friend Class TabDelimitedCallRecordExport
 				If dr.HasRows Then
 					Dim ordCallType = dr.GetOrdinal(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.CallType))
 					Dim ordTypeOfService = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.TypeOfService))
-					Dim ordMissionFunded = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.MissionFunded))
+					Dim ordMissionFunded = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Mission_Funded))
 
 					While dr.Read
 						' GetString and GetBoolean throw on NULL, so these three columns must
@@ -269,7 +269,7 @@ Friend Class TabDelimitedCallRecordExport
 
 		Protected Overrides Sub ConfigureBuilder(sqlBuilder As ICommandBuilder)
 			sqlBuilder.AddSelectClause()
-			sqlBuilder.AddRawSQLText(Me.SchAccount.Fn(Common.Schema.BillingAccount.Fields.MissionFunded))
+			sqlBuilder.AddRawSQLText(Me.SchAccount.Fn(Common.Schema.BillingAccount.Fields.Mission_Funded))
 
 			sqlBuilder.AddFromClause()
 			sqlBuilder.AddInnerJoin(Me.SchBilledHistory.TableName(),

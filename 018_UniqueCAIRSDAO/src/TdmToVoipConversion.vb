@@ -7,7 +7,7 @@ Public Class TdmToVoipConversion : Inherits DAOBase
     Private Shared Function Settings() As DAOBaseHelper
         Dim f As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.TdmToVoipConversion, "TdmToVoipConversion")
         ' The sort field is the enum member's name, such as "Phone", not its numeric value.
-        f.PrimarySortField = DirectCast(Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain.Fields.Phone, Global.Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain.Fields).ToString
+        f.PrimarySortField = DirectCast(Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain.Fields.Association_Set, Global.Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain.Fields).ToString
         f.SourceSchema = New Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain
         f.Displays.InsertUpdate = "ClassName.InsertUpdate"
         f.Displays.List = "ClassName.List"

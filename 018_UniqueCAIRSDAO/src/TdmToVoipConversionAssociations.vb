@@ -118,7 +118,7 @@ Public Class TdmToVoipConversionAssociations
     ''' names, the other six are returned. For any switch type other than AS5300 or Cisco the result
     ''' stays Nothing, and no groups are added.
     ''' </summary>
-    Private Function GetMissingTables(ByVal ds As DataSet, ByVal sType As Switch.SwitchType) As List(Of String)
+    Private Function GetMissingTables(ByVal ds As DataSet, ByVal sType As DTO.Table.Switch.SwitchType) As List(Of String)
         Dim resultList As List(Of String) = Nothing
         Dim dv As New DataView(ds.Tables(0))
         ' The True argument makes the rows distinct, so each group name appears once however many
@@ -127,10 +127,10 @@ Public Class TdmToVoipConversionAssociations
         Dim listOfCurrentFieldGroups As List(Of String) = ConvertOneColumnTableToList(dt)
         If listOfCurrentFieldGroups Is Nothing Then Return Nothing
 
-        If sType = Switch.SwitchType.AS5300 Then
+        If sType = DTO.Table.Switch.SwitchType.AS5300 Then
             resultList = CompareAgainstVoIpFields(listOfCurrentFieldGroups _
                                                , [Enum].GetNames(GetType(SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.AS5300.GroupNames)))
-        ElseIf sType = Switch.SwitchType.Cisco Then
+        ElseIf sType = DTO.Table.Switch.SwitchType.Cisco Then
             resultList = CompareAgainstVoIpFields(listOfCurrentFieldGroups _
                                                , [Enum].GetNames(GetType(SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.Cisco.GroupNames)))
         End If
@@ -205,12 +205,12 @@ Public Class TdmToVoipConversionAssociations
     ''' <summary>
     ''' Any switch type other than Cisco or AS5300 throws before a row is written.
     ''' </summary>
-    Private Sub InsertDefaultValuesBasedOnToSwitch(ByVal switchType As Switch.SwitchType, ByVal assocGuid As Guid)
+    Private Sub InsertDefaultValuesBasedOnToSwitch(ByVal switchType As DTO.Table.Switch.SwitchType, ByVal assocGuid As Guid)
         Select Case switchType
-            Case Switch.SwitchType.Cisco
+            Case DTO.Table.Switch.SwitchType.Cisco
                 DoCiscoInitialFields(assocGuid)
 
-            Case Switch.SwitchType.AS5300
+            Case DTO.Table.Switch.SwitchType.AS5300
                 DoAs5300InitialFields(assocGuid)
 
             Case Else
@@ -459,7 +459,7 @@ Public Class TdmToVoipConversionAssociations
             With DCB
                 .AddRawSQLText($"INSERT INTO {assocItemsSchema.TableName}")
                 .AddRawSQLText($"({Common.Schema.TDMToVoipAssociationItems.Fields.GUID.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.TDMToVoipAssociationMainGuid.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.FieldGroupName.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.FieldName.ToString}," _
-                              & $"{Common.Schema.TDMToVoipAssociationItems.Fields.FromSwitchField.ToString}, {Common.Schema.TDMToVoipAssociationItems.Fields.DefaultValue.ToString})")
+                              & $"{Common.Schema.TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString}, {Common.Schema.TDMToVoipAssociationItems.Fields.Default_Value.ToString})")
                 .AddRawSQLText("VALUES (")
                 Dim items As New Common.Schema.TDMToVoipAssociationItems
                 ' Each row gets its own new GUID, so seeding the same group twice would give it
@@ -472,9 +472,9 @@ Public Class TdmToVoipConversionAssociations
                 .AddRawSQLText(",")
                 .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.FieldName), fieldName, DbType.String)
                 .AddRawSQLText(",")
-                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.FromSwitchField), fromSwitchField, DbType.String)
+                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.From_Switch_Field), fromSwitchField, DbType.String)
                 .AddRawSQLText(",")
-                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.DefaultValue), defaultValue, DbType.String)
+                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.Default_Value), defaultValue, DbType.String)
                 .AddRawSQLText(")")
 
                 Dim cmd = .BuildDbCommand(True)

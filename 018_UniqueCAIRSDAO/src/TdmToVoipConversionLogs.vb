@@ -37,7 +37,7 @@ Public Class TdmToVoipConversionLogSession
         Dim sessionSchema = New TDMToVoipProjectLogSession()
         ' Only the first table of the DataSet is touched, and only its VersionId column is
         ' reformatted.
-        Common.Display.Properties.ColumnDataFormat(dt.Columns(sessionSchema.Fn(TDMToVoipProjectLogSession.Fields.VersionId, False))) = DataFormat.DateTime
+        Common.Display.Properties.ColumnDataFormat(dt.Columns(sessionSchema.Fn(TDMToVoipProjectLogSession.Fields.VersionId, False))) = DataFormat.DateAndTime
     End Sub
 
 End Class

@@ -163,7 +163,7 @@ Public Class TdmToVoipLookupItems
             Dim assoItms As New CAIRS.Common.Schema.TDMToVoipAssociationItems
 
             dcb.AddRawSQLText(String.Format("UPDATE {0} SET ", mainLkp.TableName))
-            dcb.AddSQLExpression(CAIRS.Common.Schema.TDMToVoipLookupMain.Fields.MappedProjectAssociations.ToString, "=", mappedProjectAssociations, DbType.String)
+            dcb.AddSQLExpression(CAIRS.Common.Schema.TDMToVoipLookupMain.Fields.SpreadsheetFieldAssociations.ToString, "=", mappedProjectAssociations, DbType.String)
             dcb.AddRawSQLText(" WHERE ")
             dcb.AddSQLExpression(CAIRS.Common.Schema.TDMToVoipLookupMain.Fields.GUID.ToString, "=", mainGuid, DbType.Guid)
             sqlCmd = dcb.BuildDbCommand(True)

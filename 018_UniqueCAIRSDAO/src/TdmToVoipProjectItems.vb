@@ -102,7 +102,7 @@ Public Class TdmToVoipProjectItems
     End Function
 
     Private Function IsExistingAs5300Set(ByVal voipSwitchGuid As Guid, voipNumber As String) As Boolean
-        Dim phone = AS5300Phone.FirstOrDefault(
+        Dim phone = Common.Schema.AS5300Phone.FirstOrDefault(
             $"WHERE {NameOf(_table_AS5300PHONE.Fields.SwitchGUID)} = @0 AND {NameOf(_table_AS5300PHONE.Fields.User_Directory_Number)} = @1",
             voipSwitchGuid, voipNumber)
 
@@ -110,7 +110,7 @@ Public Class TdmToVoipProjectItems
     End Function
 
     Private Function IsExistingCiscoSet(ByVal voipSwitchGuid As Guid, voipNumber As String) As Boolean
-        Dim directory = CiscoDirectory.FirstOrDefault(
+        Dim directory = Common.Schema.CiscoDirectory.FirstOrDefault(
             $"WHERE {NameOf(_table_CiscoVG248Directory.Fields.SwitchGUID)} = @0 AND {NameOf(_table_CiscoVG248Directory.Fields.Directory_Number)} = @1",
             voipSwitchGuid, voipNumber)
 
@@ -342,8 +342,8 @@ Public Class TdmToVoipProjectItems
                              "=",
                              projectGuid, DbType.Guid)
         Sql.AddRawSQLText($" AND {NameOf(Common.Schema.TDMToVoipProjectItems)}.{NameOf(Common.Schema.TDMToVoipProjectItems.Fields.SetMainGuid)} NOT IN ( ")
-        Sql.AddRawSQLText($" SELECT {NameOf(PrimaryNumberOnSet)}.{NameOf(PrimaryNumberOnSet.Fields.GUID)} ")
-        Sql.AddRawSQLText($" FROM {NameOf(PrimaryNumberOnSet)} )")
+        Sql.AddRawSQLText($" SELECT {NameOf(Common.Schema.View.PrimaryNumberOnSet)}.{NameOf(Common.Schema.View.PrimaryNumberOnSet.Fields.GUID)} ")
+        Sql.AddRawSQLText($" FROM {NameOf(Common.Schema.View.PrimaryNumberOnSet)} )")
         Return Sql
     End Function
 

@@ -29,7 +29,7 @@ Public Class TdmToVoipTranslation : Inherits DAOBase
 		helper.Displays.InsertUpdate = "TdmToVoipTranslation.InsertUpdate"
 		helper.Displays.List = "TdmToVoipTranslation.List"
 
-		helper.PrimarySortField = Common.Schema.TDMToVoipTranslationMain.Fields.PrimaryFileString.ToString
+		helper.PrimarySortField = Common.Schema.TDMToVoipTranslationMain.Fields.Translation_Table_Name.ToString
 		helper.SourceSchema = New Common.Schema.TDMToVoipTranslationMain
 		Return helper
 	End Function

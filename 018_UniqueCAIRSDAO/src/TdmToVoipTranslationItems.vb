@@ -30,7 +30,7 @@ Public Class TdmToVoipTranslationItems : Inherits DAOBase
 		helper.Displays.InsertUpdate = "TdmToVoipTranslationItems.InsertUpdate"
 		helper.Displays.List = "TdmToVoipTranslationItems.List"
 
-		helper.PrimarySortField = Common.Schema.TDMToVoipTranslationItems.Fields.PrimaryFileString.ToString
+		helper.PrimarySortField = Common.Schema.TDMToVoipTranslationItems.Fields.OriginalValue.ToString
 		helper.SourceSchema = New Common.Schema.TDMToVoipTranslationItems
 		Return helper
 	End Function
@@ -43,7 +43,7 @@ Public Class TdmToVoipTranslationItems : Inherits DAOBase
 	Protected Overrides Sub ManageCustomActionKey(ByVal p_modelState As Utilities.ModelState)
 		Select Case p_modelState.ActionKey
 			Case "TdmToVoipTranslationItems.LIST.GetTranslationItemsByGuid"
-				MyBase.DoList(p_modelState, "TdmToVoipTranslationItems.List", Common.Schema.TDMToVoipTranslationItems.Fields.PrimaryFileString.ToString, Nothing)
+				MyBase.DoList(p_modelState, "TdmToVoipTranslationItems.List", Common.Schema.TDMToVoipTranslationItems.Fields.OriginalValue.ToString, Nothing)
 
 			Case "TdmToVoipTranslationItems.UPDATE.UpdateTranslationTables"
 				UpdateTranslationTable(p_modelState)
@@ -107,7 +107,7 @@ Public Class TdmToVoipTranslationItems : Inherits DAOBase
 		Dim transMainGuid As Guid
 
 
-		transMainGuid = GuidHelper.ObjectToGuid(p_modelState.HashTable(Orm.Field.GUID))
+		transMainGuid = GuidHelper.ObjectToGuid(p_modelState.HashTable(Unique.Lib.Model.Constant.TDMToVoipTranslationMain.Field.GUID))
 
 		daoCommand = New DAOHelper.DAOCommandBuilder(daoHelper)
 		daoCommand.AddRawSQLText(String.Format("SELECT * FROM {0} WHERE ", schema.TableName))

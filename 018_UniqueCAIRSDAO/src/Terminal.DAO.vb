@@ -274,9 +274,9 @@ Public Class Terminal
 		Dim orderby As New System.Text.StringBuilder
 		Dim searchList As String
 		orderby.Append(" ORDER BY ")
-		orderby.Append(View.BuildingCableService.Fields.BuildingName.ToString)
+		orderby.Append(View.BuildingCableService.Fields.Building_Name.ToString)
 		orderby.Append(",")
-		orderby.Append(View.BuildingCableService.Fields.TerminalName.ToString)
+		orderby.Append(View.BuildingCableService.Fields.Terminal_Name.ToString)
 		searchList = View.BuildingCableService.Fields.TerminalGuid.ToString
 		DoList(p_modelState, "Terminal.List.ByConnectionService", searchList, orderby.ToString)
 	End Sub
@@ -355,7 +355,7 @@ Public Class Terminal
    Dim terminalConn As New Schema.TerminalConnection
    Dim termGUIDField As String = terminalConn.Fn(Schema.TerminalConnection.Fields.TerminalGuid)
    Dim groupGUIDField As String = terminalConn.Fn(Schema.TerminalConnection.Fields.GroupGuid)
-   Dim searchGroup As New Search.Group(Search.SearchOperator.And_Operator)
+   Dim searchGroup As New Search.Group(Search.SearchOperator.[AND])
    Dim searchTermGUID As New Search.Item(termGUIDField, "=", newTerminalGUID, DbType.Guid)
    Dim searchGroupGUID As New Search.Item(groupGUIDField, "=", groupGUID, DbType.Guid)
    searchGroup.Items.Add(searchTermGUID)
@@ -398,16 +398,16 @@ Public Class Terminal
                                             ByVal endPath As Integer) As DataTable
    Dim terminalConn As New Schema.View.ConnectionGroupMultipleList
    Dim connGroupGUID As Search.Group
-   connGroupGUID = New Search.Group(Search.SearchOperator.And_Operator)
+   connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
 
    Dim searchTerminalGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
    Dim searchGroupGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.ConnectionGroupGuid), _
                                          "=", groupGUID, DbType.Guid)
-   Dim searchBeginFiberPathNumother As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.FiberPathNumber), _
+   Dim searchBeginFiberPathNumother As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.Path_Number), _
                                          ">=", beginPath, _
                                          DbType.Int16)
-   Dim searchEndFiberPathNumother As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.FiberPathNumber), _
+   Dim searchEndFiberPathNumother As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.Path_Number), _
                                          "<=", endPath, _
                                          DbType.Int16)
    connGroupGUID.Items.Add(searchTerminalGUID)
@@ -416,7 +416,7 @@ Public Class Terminal
    connGroupGUID.Items.Add(searchEndFiberPathNumother)
    Return DoSelectWithoutDisplay(terminalConn.ViewName, _
                                  connGroupGUID, True, _
-                                 " ORDER BY " & terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.FiberPathNumber))
+                                 " ORDER BY " & terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.Path_Number))
  End Function
 
 Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
@@ -425,16 +425,16 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
                                               ByVal endPath As Integer) As DataTable
    Dim connectionDetails As New Schema.View.ConnectionGroupCrossImportDetailList
 	Dim connGroupGUID As Search.Group
-	connGroupGUID = New Search.Group(Search.SearchOperator.And_Operator)
+	connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
 
    Dim searchTerminalGUID As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
    Dim searchGroupGUID As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.ConnectionGroupGuid), _
                                          "=", groupGUID, DbType.Guid)
-   Dim searchBeginFiberPathNumother As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.FiberPathNumber), _
+   Dim searchBeginFiberPathNumother As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.Path_Number), _
                                          ">=", beginPath, _
                                          DbType.Int16)
-   Dim searchEndFiberPathNumother As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.FiberPathNumber), _
+   Dim searchEndFiberPathNumother As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.Path_Number), _
                                          "<=", endPath, _
                                          DbType.Int16)
    connGroupGUID.Items.Add(searchTerminalGUID)
@@ -449,7 +449,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
                                                           ByVal groupGUID As Guid) As DataTable
    Dim terminalConn As New Schema.View.ConnectionGroupMultipleList
    Dim connGroupGUID As Search.Group
-   connGroupGUID = New Search.Group(Search.SearchOperator.And_Operator)
+   connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
    Dim searchTerminalGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
    Dim searchGroupGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.ConnectionGroupGuid), _
@@ -463,7 +463,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
  Private Function IsTherePathOverlapBetweenTables(ByVal dTableX As DataTable, _
                                                   ByVal dTableY As DataTable) As Boolean
    Dim connectionGrpList As New Schema.View.ConnectionGroupMultipleList
-   Dim termMultiGUIDFld As String = connectionGrpList.Fn(Schema.View.ConnectionGroupMultipleList.Fields.ConnectionMultipleGuid)
+   Dim termMultiGUIDFld As String = connectionGrpList.Fn(Schema.View.ConnectionGroupMultipleList.Fields.MultipleGUID)
    Dim multiGUID As Guid
    Dim searchRow() As DataRow
    For Each dRow As DataRow In dTableX.Rows
@@ -512,7 +512,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
    For Each dRow As DataRow In dTable.Rows
      numberOfPosts = numberOfPosts + 1
      ' MultipleInGuid2 is the ConnectionMultiple key that is updated for each row.
-     multipleGUID = Unique.Utilities.GuidHelper.ObjectToGuid(dRow(connectionGrpList.Fn(Schema.View.ConnectionGroupMultipleList.Fields.MultipleInGuid2)))
+     multipleGUID = Unique.Utilities.GuidHelper.ObjectToGuid(dRow(connectionGrpList.Fn(Schema.View.ConnectionGroupMultipleList.Fields.MultipleGUID)))
      UpdateTermGUIDConnectionMultiple(multipleGUID, newTerminalGUID, numberOfPosts)
    Next
  End Sub
@@ -594,7 +594,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
    Dim crossTermGUID2 As Guid
 
    For Each dRow As Data.DataRow In dTable.Rows
-     multipleInGUID = Unique.Utilities.GuidHelper.ObjectToGuid(dRow(connectionGrpList.Fn(Schema.View.ConnectionGroupMultipleList.Fields.MultipleInGuid2)))
+     multipleInGUID = Unique.Utilities.GuidHelper.ObjectToGuid(dRow(connectionGrpList.Fn(Schema.View.ConnectionGroupMultipleList.Fields.MultipleGUID)))
      crossTermGUID1 = GetCrossTerminalOutOfInMultipleGUID(multipleInGUID)
      ' Guid.Empty means no cross terminal was found, so nothing is updated.
      If crossTermGUID1 <> Guid.Empty Then
@@ -639,7 +639,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
 			' The sought row sits one position number above the found row.
 			Dim termIntPositionItem As New Search.Item(crossTermIntPositionFld, "=", termIntPositionNum + 1, DbType.Int16)
        Dim connGroupGUID As Search.Group
-       connGroupGUID = New Search.Group(Search.SearchOperator.And_Operator)
+       connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
        connGroupGUID.Items.Add(termIntGUIDItem)
 			connGroupGUID.Items.Add(termIntPositionItem)
 			Dim termCrossTerminaltable As DataTable = DoSelectWithoutDisplay(crossTerm.TableName, _
@@ -690,7 +690,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
                                         ByVal groupGUID As Guid) As DataTable
    Dim termConn As New Schema.TerminalConnection
    Dim connGroupGUID As Search.Group
-   connGroupGUID = New Search.Group(Search.SearchOperator.And_Operator)
+   connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
    Dim searchTerminalGUID As New Search.Item(termConn.Fn(Schema.TerminalConnection.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
    Dim searchGroupGUID As New Search.Item(termConn.Fn(Schema.TerminalConnection.Fields.GroupGuid), _

@@ -364,7 +364,7 @@ Public Class TerminalConnection
         cb.AddRawSQLText(",")
         cb.AddRawSQLText(schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.Name, True))
         cb.AddRawSQLText(" FROM ")
-        cb.AddRawSQLText(SQLInnerJoin(schemaCG.TableName, schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID),
+        cb.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schemaCG.TableName, schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID),
                                                schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection)))
         cb.AddRawSQLText(" WHERE ")
         cb.AddSQLExpression(schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Terminal), "=",

@@ -77,7 +77,7 @@ Public Class TerminalConnectionPath
         Dim sgPrimary As New Unique.Utilities.Search.Group(SearchOperator.And)
 
         sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.TerminalFN, schFrameUsage))
-        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.FRAMEFN, schFrameUsage))
+        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.Frame_Name, schFrameUsage))
         sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.TERMINALROWFN, schFrameUsage))
         sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.BLOCKFN, schFrameUsage))
 
@@ -154,13 +154,13 @@ Public Class TerminalConnectionPath
                 Dim BeginPath As Integer = CInt(p_modelState.HashTable("Start_Path"))
                 ' The bounds are inclusive: Start_Path 5 and End_Path 12 keep paths 5 through
                 ' 12. They apply only when a ConnectionGUID is given.
-                sgPrimary.AddItemToSearch(New Utilities.Search.Item(schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber), ">=", BeginPath, DbType.Int32))
+                sgPrimary.AddItemToSearch(New Utilities.Search.Item(schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), ">=", BeginPath, DbType.Int32))
 
             End If
 
             If p_modelState.HashTable.Contains("End_Path") Then
                 Dim last_path As Integer = CInt(p_modelState.HashTable("End_Path"))
-                sgPrimary.AddItemToSearch(New Utilities.Search.Item(schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber), "<=", last_path, DbType.Int32))
+                sgPrimary.AddItemToSearch(New Utilities.Search.Item(schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", last_path, DbType.Int32))
 
             End If
 
@@ -222,23 +222,23 @@ Public Class TerminalConnectionPath
 
         ' In a single-line If, every colon-separated statement runs only when the key is
         ' present, so the Dim and the filter go together. The bound is inclusive.
-        If p_modelState.HashTable.Contains(Schema.View.BuildingCableService.Fields.StartPath.ToString) Then Dim MyStartPath As Integer = CInt( _
-p_modelState.HashTable(Schema.View.BuildingCableService.Fields.StartPath.ToString)) : pgPrimary.AddItemToSearch(New Utilities.Search.Item( _
-schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber), ">=", MyStartPath, DbType.Int32))
+        If p_modelState.HashTable.Contains(Schema.View.BuildingCableService.Fields.Start_Path.ToString) Then Dim MyStartPath As Integer = CInt( _
+p_modelState.HashTable(Schema.View.BuildingCableService.Fields.Start_Path.ToString)) : pgPrimary.AddItemToSearch(New Utilities.Search.Item( _
+schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), ">=", MyStartPath, DbType.Int32))
 
-        If p_modelState.HashTable.Contains(Schema.View.BuildingCableService.Fields.EndPath.ToString) Then Dim MyEndPath As Integer = CInt( _
-p_modelState.HashTable(Schema.View.BuildingCableService.Fields.EndPath.ToString)) : pgPrimary.AddItemToSearch(New Utilities.Search.Item( _
-schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber), "<=", MyEndPath, DbType.Int32))
+        If p_modelState.HashTable.Contains(Schema.View.BuildingCableService.Fields.End_Path.ToString) Then Dim MyEndPath As Integer = CInt( _
+p_modelState.HashTable(Schema.View.BuildingCableService.Fields.End_Path.ToString)) : pgPrimary.AddItemToSearch(New Utilities.Search.Item( _
+schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEndPath, DbType.Int32))
 
         Dim daoHelper As DAOHelper = New DAOHelper
         Dim dbCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
         dbCommand.AddRawSQLText("SELECT ")
-        dbCommand.AddRawSQLText(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber))
+        dbCommand.AddRawSQLText(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number))
         dbCommand.AddRawSQLText(" FROM ")
         dbCommand.AddRawSQLText(schTermApp.ViewName)
         dbCommand.AddWhereClauseFromSearchGroup(pgPrimary)
         dbCommand.AddRawSQLText(" ORDER BY ")
-        dbCommand.AddRawSQLText(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber))
+        dbCommand.AddRawSQLText(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number))
 
         Dim dsData As DataSet = New DataSet
         daoHelper.FillDataset(dsData, dbCommand.BuildDbCommand(), schTermApp.ViewName, False)
@@ -359,12 +359,12 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber), "<=", MyEnd
         ' Looks the row up by the view row's Original ConnectionMultipleGUID. A deleted row
         ' only has an Original version, and this still finds the source row when the key was
         ' edited. If nothing matches, indexing the empty result throws.
-        Dim sourceRow As DataRow = CType(dtSource.Select(SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
+        Dim sourceRow As DataRow = CType(dtSource.Select(Utilities.ADOMod.SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
         sourceRow.Delete()
     End Sub
 
     Private Sub Do_Update_ModifyRowInSource(viewRow As DataRow, dtSource As DataTable, schMultiple As ConnectionMultiple, schView As Schema.View.TerminalAppearanceList)
-        Dim sourceRow As DataRow = CType(dtSource.Select(SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
+        Dim sourceRow As DataRow = CType(dtSource.Select(Utilities.ADOMod.SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
         Do_Update_ModifyRowValues(viewRow, sourceRow, schMultiple, schView)
     End Sub
 
@@ -435,7 +435,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber), "<=", MyEnd
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PairOrder) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.RelSeqOrder) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.TerminalPort) & _
-        "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PathNumber)
+        "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number)
 
     End Function
 

@@ -78,7 +78,7 @@ Public Class TollTicketControlNumbers
 		MyBase.DoSummaryList(p_modelState)
 
 		Dim dsTTCN As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
-		If IsDatasetWithRows(dsTTCN) = False Then
+		If Utilities.ADOMod.IsDatasetWithRows(dsTTCN) = False Then
 			Exit Sub
 		End If
 
@@ -100,8 +100,8 @@ Public Class TollTicketControlNumbers
 		Dim item As Utilities.Search.Item
 		' Status is compared as a byte here, while the status view in Do_GetControlNumbers is
 		' filtered by enum names as strings.
-		item = New Utilities.Search.Item(tbl.Fn(tbl.Fields.Status), "=", Schema.TollTicketControlNumbers.Status.Expired, DbType.Byte)
-		Dim group As New Utilities.Search.Group(Search.SearchOperator.AND_Operator)
+		item = New Utilities.Search.Item(tbl.Fn(tbl.Fields.Status), "=", DTO.Table.TollTicketControlNumbers.Status.Expired, DbType.Byte)
+		Dim group As New Utilities.Search.Group(Search.SearchOperator.[AND])
 		group.AddItemToSearch(item)
 
 		Dim TCOGUID As Guid
@@ -131,7 +131,7 @@ Public Class TollTicketControlNumbers
 		Common.Display.Properties.ColumnIsDropdown(dt.Columns(tbl.Fn(tbl.Fields.Status))) = True
 
 		Dim ddwn As New Common.DropdownHelper
-		Dim dt_item As DataTable = ddwn.BuildEnumDropdown(tbl.Fn(tbl.Fields.Status), GetType(Schema.TollTicketControlNumbers.Status))
+		Dim dt_item As DataTable = ddwn.BuildEnumDropdown(tbl.Fn(tbl.Fields.Status), GetType(DTO.Table.TollTicketControlNumbers.Status))
 		ddwn.AddDropdownToDataset(ds, dt_item, tbl.Fn(tbl.Fields.Status))
 
 		p_modelState.HashTable("DataSet") = ds
@@ -145,7 +145,7 @@ Public Class TollTicketControlNumbers
 		Dim TCOGUID As Guid = Guid.Empty
 		Dim item As Utilities.Search.Item
 		Dim group_level1 As New Utilities.Search.Group(Search.SearchOperator.[OR])
-		Dim group_level2 As New Utilities.Search.Group(Search.SearchOperator.AND_Operator)
+		Dim group_level2 As New Utilities.Search.Group(Search.SearchOperator.[AND])
 
 		' Filters take precedence in this order: ListOfSomeType, then a ControlNumber entry, then
 		' all statuses. These tests are ORed together and then ANDed with the optional TCOGUID.
@@ -167,7 +167,7 @@ Public Class TollTicketControlNumbers
 		Else
 			' The view's Status column is matched against each enum name, so a status text outside
 			' the enum is never listed.
-			For Each returnType As Schema.TollTicketControlNumbers.Status In System.Enum.GetValues(GetType(Schema.TollTicketControlNumbers.Status))
+			For Each returnType As DTO.Table.TollTicketControlNumbers.Status In System.Enum.GetValues(GetType(DTO.Table.TollTicketControlNumbers.Status))
 				item = New Utilities.Search.Item(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.Status), "=", returnType.ToString, DbType.String)
 				group_level1.AddItemToSearch(item)
 			Next
@@ -233,17 +233,17 @@ Public Class TollTicketControlNumbers
 		Dim dt As DataTable = Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.TollTicketControlNumbers())
 		Dim newRow As DataRow
 		Dim strNewControlNumber As String = AutoNumber.Data.StandardActions.GenerateNumber(AutoNumberSchema.Component.TollTicketControlNumbers)
-		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblTCOMain.Fn(tblTCOMain.Fields.VIPTCO), "=", True, DbType.Boolean)
+		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblTCOMain.Fn(tblTCOMain.Fields.VIP_TCO), "=", True, DbType.Boolean)
 		Dim dtVIPTCO As DataTable = DoSelectWithoutDisplay(tblTCOMain.TableName, item)
 
 		Dim guidVIPTCO = Utilities.GuidHelper.ObjectToGuid(dtVIPTCO.Rows(0).Item(tblTCOMain.Fn(tblTCOMain.Fields.GUID)))
-		Dim strVIPTCOName = CStr(dtVIPTCO.Rows(0).Item(tblTCOMain.Fn(tblTCOMain.Fields.TCOName)))
+		Dim strVIPTCOName = CStr(dtVIPTCO.Rows(0).Item(tblTCOMain.Fn(tblTCOMain.Fields.TCO_Name)))
 
 		newRow = dt.NewRow
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.GUID)) = Guid.NewGuid
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ControlNumber)) = strNewControlNumber
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ExpirationDate)) = Date.Now
-		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Status)) = Schema.TollTicketControlNumbers.Status.Assigned
+		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Assigned
 		If guidVIPTCO <> Guid.Empty Then
 			newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.TCOGuid)) = guidVIPTCO
 
@@ -255,7 +255,7 @@ Public Class TollTicketControlNumbers
 		' Callers read the new number, the saved table and the VIP TCO name from these entries.
 		p_modelState.HashTable(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ControlNumber)) = strNewControlNumber
 		p_modelState.HashTable("DataTable") = dt
-		p_modelState.HashTable(tblTCOMain.Fn(tblTCOMain.Fields.TCOName)) = strVIPTCOName
+		p_modelState.HashTable(tblTCOMain.Fn(tblTCOMain.Fields.TCO_Name)) = strVIPTCOName
 	End Sub
 #End Region
 
@@ -300,7 +300,7 @@ Public Class TollTicketControlNumbers
 		Return False
 	End Function
 
-	Private Sub ChangeControlNumberStatus(ByVal controlNumberGuid As Guid, ByVal newStatus As Schema.TollTicketControlNumbers.Status)
+	Private Sub ChangeControlNumberStatus(ByVal controlNumberGuid As Guid, ByVal newStatus As DTO.Table.TollTicketControlNumbers.Status)
 		Dim daoManager As IDAOManager = DAOFactory.CreateGeneralDAOManager()
 
 		Dim builder As ICommandBuilder = daoManager.CreateCommandBuilder()
@@ -346,7 +346,7 @@ Public Class TollTicketControlNumbers
 		builder.AddRawSQLText(NameOf(Schema.ControlNumbersAssigned))
 		builder.AddWhereClause()
 		'Expression(fieldname, operator, value, dataType)
-		builder.AddSQLExpression(Unique.CAIRS.Common.Schema.ControlNumbersAssigned.Fields.TollTicketControlNumberGuid.ToString, "=", controlNumberGuid, DbType.Guid)
+		builder.AddSQLExpression(Unique.CAIRS.Common.Schema.ControlNumbersAssigned.Fields.Control_Number_Guid.ToString, "=", controlNumberGuid, DbType.Guid)
 
 		Using cmd As DbCommand = builder.BuildDbCommand
 
@@ -364,7 +364,7 @@ Public Class TollTicketControlNumbers
 	Private Sub Do_ChangeControlNumberStatus(p_modelState As ModelState)
 		Dim tblTCN As New Schema.TollTicketControlNumbers
 		Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.ControlNumber)))
-		Dim newStatus = CType(CByte(p_modelState.HashTable("StatusCode")), Schema.TollTicketControlNumbers.Status)
+		Dim newStatus = CType(CByte(p_modelState.HashTable("StatusCode")), DTO.Table.TollTicketControlNumbers.Status)
 
 		Dim queryInfo As CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo
 		queryInfo = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
@@ -374,11 +374,11 @@ Public Class TollTicketControlNumbers
 			Dim dtoControlNumber As DTO.Table.TollTicketControlNumbers.DTOBasic
 			dtoControlNumber = instance.TryLoadFirst()
 			If dtoControlNumber Is Nothing Then
-				If newStatus <> Schema.TollTicketControlNumbers.Status.Ok Then
+				If newStatus <> DTO.Table.TollTicketControlNumbers.Status.Available Then
 					Throw New ApplicationException("The control number does not exist.  The status of the control number cannot be changed.")
 				End If
 
-			ElseIf newStatus = Schema.TollTicketControlNumbers.Status.Ok Then
+			ElseIf newStatus = DTO.Table.TollTicketControlNumbers.Status.Available Then
 				' A missing TCOGuid becomes Guid.Empty, which IsVIPTCO reports as not VIP.
 				If IsVIPTCO(dtoControlNumber.TCOGuid.GetValueOrDefault) Then
 					' remove the control number automatically
@@ -422,19 +422,19 @@ Public Class TollTicketControlNumbers
 
 		Try
 			If dtControlNumber.Rows.Count > 0 Then
-				Select Case CType(CByte(dtControlNumber.Rows(0).Item(tblTCN.Fn(tblTCN.Fields.Status))), Schema.TollTicketControlNumbers.Status)
-					Case Schema.TollTicketControlNumbers.Status.Ok
-						dtControlNumber.Rows(0).Item(tblTCN.Fn(tblTCN.Fields.Status)) = Schema.TollTicketControlNumbers.Status.Assigned
+				Select Case CType(CByte(dtControlNumber.Rows(0).Item(tblTCN.Fn(tblTCN.Fields.Status))), DTO.Table.TollTicketControlNumbers.Status)
+					Case DTO.Table.TollTicketControlNumbers.Status.Available
+						dtControlNumber.Rows(0).Item(tblTCN.Fn(tblTCN.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Assigned
 
 						Me.DoUpdateWithoutDisplay(dtControlNumber)
 						_validationMessage = String.Empty
 
-					Case Schema.TollTicketControlNumbers.Status.Assigned
-						_validationMessage = Schema.TollTicketControlNumbers.Status.Assigned.ToString
-					Case Schema.TollTicketControlNumbers.Status.Used
-						_validationMessage = Schema.TollTicketControlNumbers.Status.Used.ToString
-					Case Schema.TollTicketControlNumbers.Status.Expired
-						_validationMessage = Schema.TollTicketControlNumbers.Status.Expired.ToString
+					Case DTO.Table.TollTicketControlNumbers.Status.Assigned
+						_validationMessage = DTO.Table.TollTicketControlNumbers.Status.Assigned.ToString
+					Case DTO.Table.TollTicketControlNumbers.Status.Used
+						_validationMessage = DTO.Table.TollTicketControlNumbers.Status.Used.ToString
+					Case DTO.Table.TollTicketControlNumbers.Status.Expired
+						_validationMessage = DTO.Table.TollTicketControlNumbers.Status.Expired.ToString
 				End Select
 				If _validationMessage <> String.Empty Then
 					_validationMessage = "Control number status is """ & _validationMessage & """ and therefore can not be used."
@@ -486,7 +486,7 @@ Public Class TollTicketControlNumbers
 			Dim tcnGUID = GuidHelper.ObjectToGuid(dtControlNumber.Rows(0).Item(tblCN.Fn(tblCN.Fields.GUID)))
 			Dim item As Utilities.Search.Item
 
-			item = New Utilities.Search.Item(tblCNA.Fn(tblCNA.Fields.TollTicketControlNumberGuid), "=", tcnGUID, DbType.Guid, "")
+			item = New Utilities.Search.Item(tblCNA.Fn(tblCNA.Fields.Control_Number_Guid), "=", tcnGUID, DbType.Guid, "")
 			Dim dtFromCNA As DataTable = Me.DoSelectWithoutDisplay(tblCNA.TableName, item)
 			dtFromCNA.Rows(0).Delete()
 			Me.DoUpdateWithoutDisplay(dtFromCNA)
@@ -528,7 +528,7 @@ Public Class TollTicketControlNumbers
 				Dim dr As DataRow
 				dr = dtCNA.NewRow
 				dr(tblCNA.Fn(tblCNA.Fields.GUID)) = guidCNA
-				dr(tblCNA.Fn(tblCNA.Fields.TollTicketControlNumberGuid)) = tcnRecordGuid
+				dr(tblCNA.Fn(tblCNA.Fields.Control_Number_Guid)) = tcnRecordGuid
 
 				If TTGuid = Guid.Empty Then
 					dr(tblCNA.Fn(tblCNA.Fields.TollTicketGuid)) = DBNull.Value
@@ -584,12 +584,12 @@ Public Class TollTicketControlNumbers
 		Dim builder = daoManager.CreateCommandBuilder()
 		builder.AddSelectClause()
 		builder.AddTopClause(1)
-		builder.AddRawSQLText(tblLog.Fn(Schema.ControlNumberAutomaticCreationLog.Fields.ProcessStartDate))
+		builder.AddRawSQLText(tblLog.Fn(Schema.ControlNumberAutomaticCreationLog.Fields.Process_Start_Date))
 		builder.AddFromClause()
 		builder.AddRawSQLText(tblLog.TableName)
 
 		Dim sortList As New List(Of Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem)
-		sortList.Add(New Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem(tblLog.Fn(Schema.ControlNumberAutomaticCreationLog.Fields.ProcessStartDate), Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Desc))
+		sortList.Add(New Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem(tblLog.Fn(Schema.ControlNumberAutomaticCreationLog.Fields.Process_Start_Date), Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Desc))
 		builder.AddOrderByFromSortList(sortList)
 
 		Using cmd = builder.BuildDbCommand
@@ -703,9 +703,9 @@ Public Class TollTicketControlNumbers
 			strAppSettingsValue &= "Default.aspx?override=ttcn"
 			For Each dr As DataRow In TCO_Datatable.Rows
 				guidTCO = CType(dr.Item(tbco.Fn(tbco.Fields.GUID)), Guid)
-				intNumberOfControlNumbers = CInt(dr(tbco.Fn(tbco.Fields.ControlNumberQuantity)))
-				strTCOName = CStr(dr(tbco.Fn(tbco.Fields.TCOName)))
-				sqlGroup = New Utilities.Search.Group(Search.SearchOperator.AND_Operator)
+				intNumberOfControlNumbers = CInt(dr(tbco.Fn(tbco.Fields.Control_Number_Qty_Requested)))
+				strTCOName = CStr(dr(tbco.Fn(tbco.Fields.TCO_Name)))
+				sqlGroup = New Utilities.Search.Group(Search.SearchOperator.[AND])
 				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.GUID), "=", guidTCO, DbType.Guid))
 				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email), " IS NOT ", DBNull.Value, DbType.String))
 				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email), "<>", String.Empty, DbType.String))
@@ -771,22 +771,22 @@ Public Class TollTicketControlNumbers
 				Dim pickedTCOGUID As Guid = CType(p_modelState.HashTable("TCOGUID"), Guid)
 				Dim pickTCOControlNumberQuantity As Integer
 
-				If p_modelState.HashTable.Contains(tbco.Fn(tbco.Fields.ControlNumberQuantity)) = True Then
-					pickTCOControlNumberQuantity = CInt(p_modelState.HashTable(tbco.Fn(tbco.Fields.ControlNumberQuantity)))
+				If p_modelState.HashTable.Contains(tbco.Fn(tbco.Fields.Control_Number_Qty_Requested)) = True Then
+					pickTCOControlNumberQuantity = CInt(p_modelState.HashTable(tbco.Fn(tbco.Fields.Control_Number_Qty_Requested)))
 				Else
 					Dim tblTCOMain As New TCOMain
 					Dim dt_needControlNumber As DataTable = tblTCOMain.GetTCOAndNumberOfControlNumbersToCreate(pickedTCOGUID)
-					If IsDataTableWithRows(dt_needControlNumber) = False Then
+					If Utilities.ADOMod.IsDataTableWithRows(dt_needControlNumber) = False Then
 						Return IntTotalCreated
 					End If
-					pickTCOControlNumberQuantity = CInt(dt_needControlNumber.Rows(0).Item(tbco.Fn(tbco.Fields.ControlNumberQuantity)))
+					pickTCOControlNumberQuantity = CInt(dt_needControlNumber.Rows(0).Item(tbco.Fn(tbco.Fields.Control_Number_Qty_Requested)))
 				End If
 
 				IntTotalCreated = Me.ControlNumbers_Create_ForSingleTCO(pickedTCOGUID, pickTCOControlNumberQuantity)
 			Else
 				' create control numbers for all TCO organizations
 				For Each dr As DataRow In TCO_Datatable.Rows
-					Dim i = CInt(dr(tbco.Fn(tbco.Fields.ControlNumberQuantity)))
+					Dim i = CInt(dr(tbco.Fn(tbco.Fields.Control_Number_Qty_Requested)))
 					Dim TCOGUID As Guid = DirectCast(dr(tbco.Fn(tbco.Fields.GUID)), Guid)
 					Dim created As Integer = Me.ControlNumbers_Create_ForSingleTCO(TCOGUID, i)
 					IntTotalCreated += created
@@ -815,7 +815,7 @@ Public Class TollTicketControlNumbers
 			Dim strNewControlNumber = AutoNumber.Data.StandardActions.GenerateNumber(AutoNumberSchema.Component.ControlNumberMain)
 			newRow(tblTCN.Fn(tblTCN.Fields.ControlNumber)) = strNewControlNumber
 
-			newRow(tblTCN.Fn(tblTCN.Fields.Status)) = Schema.TollTicketControlNumbers.Status.Ok
+			newRow(tblTCN.Fn(tblTCN.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Available
 			newRow(tblTCN.Fn(tblTCN.Fields.TCOGuid)) = tcoGuid
 			newRow(tblTCN.Fn(tblTCN.Fields.ExpirationDate)) = DateTime.Now
 			dtToAddTo.Rows.Add(newRow)
@@ -831,12 +831,12 @@ Public Class TollTicketControlNumbers
 	''' </summary>
 	Private Function ControlNumbers_Expire(p_modelState As ModelState, ByVal TCO_Datatable As DataTable) As Integer
 		Dim tbl As New Schema.TollTicketControlNumbers
-		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tbl.Fn(tbl.Fields.Status), "=", Schema.TollTicketControlNumbers.Status.Ok, DbType.Byte)
+		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tbl.Fn(tbl.Fields.Status), "=", DTO.Table.TollTicketControlNumbers.Status.Available, DbType.Byte)
 		Dim dt As DataTable = Me.DoSelectWithoutDisplay(tbl.TableName, item)
 		Dim intTotalExpired = dt.Rows.Count
 		If intTotalExpired > 0 Then
 			For Each drTTCN As DataRow In dt.Rows
-				drTTCN(tbl.Fn(tbl.Fields.Status)) = Schema.TollTicketControlNumbers.Status.Expired
+				drTTCN(tbl.Fn(tbl.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Expired
 			Next
 			Me.DoUpdateWithoutDisplay(dt)
 		End If

@@ -56,7 +56,7 @@ Public Class TollTicketControlNumbersTCO
     ' The drop-down is built only when the summary list returned a Component column.
     If (dt.Columns.Contains(schTCO.Fn(Schema.View.TollTicketControlNumbersTCO.Fields.Component))) Then
       Dim dd As New DropDowns(ds, dt, m_UserPrivs, p_modelState)
-      dd.BuildDropDown(String.Empty, schTCO, Schema.View.TollTicketControlNumbersTCO.Fields.Component, Nothing, Nothing, p_modelState)
+      dd.BuildDropDown(String.Empty, schTCO, Nothing, Nothing, p_modelState)
     End If
   End Sub
 

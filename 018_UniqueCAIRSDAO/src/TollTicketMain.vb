@@ -50,7 +50,7 @@ Public Class TollTicketMain
 
         Dim DAOBaseHelper As New DAOBaseHelper(m_actionClass, "Handles Toll Ticket Main Database processes")
         DAOBaseHelper.SourceSchema = New Schema.TollTicketMain
-        DAOBaseHelper.PrimarySortField = Schema.TollTicketMain.Fields.CloseDateTime.ToString
+        DAOBaseHelper.PrimarySortField = Schema.TollTicketMain.Fields.Closing_Date_Time.ToString
         DAOBaseHelper.Displays.InsertUpdate = "TollTicketMain.InsertUpdate"
         DAOBaseHelper.Displays.ListClass = m_actionClass.DisplayList
         DAOBaseHelper.UpdateActionAllowsAllChanges = True
@@ -105,7 +105,7 @@ Public Class TollTicketMain
 
         Dim schToll As New Schema.TollTicketMain
         Dim groupByField As String
-        Dim openDateField = schToll.Fn(Schema.TollTicketMain.Fields.OpenDateTime, False)
+        Dim openDateField = schToll.Fn(Schema.TollTicketMain.Fields.Opening_Date_Time, False)
 
         If p_modelState.HashTable.Contains("Summary_GroupByField") Then
 
@@ -154,7 +154,7 @@ Public Class TollTicketMain
 
         Dim schToll As New Schema.TollTicketMain
         Dim fieldStartDateTime As String = schToll.Fn(Schema.TollTicketMain.Fields.StartDateTime, False)
-        Dim fieldEndDateTime As String = schToll.Fn(Schema.TollTicketMain.Fields.CloseDateTime, False)
+        Dim fieldEndDateTime As String = schToll.Fn(Schema.TollTicketMain.Fields.Closing_Date_Time, False)
 
         ReplaceDateTimeFieldWithDateForGroupBy(results, fieldStartDateTime)
         ' The summary open date groups on the date of StartDateTime, not OpenDateTime.
@@ -202,7 +202,7 @@ Public Class TollTicketMain
     ''' </summary>
     Protected Overrides Function DoSummaryList_SelectClauseOverrideFields(p_modelState As ModelState, groupByFields As String, displayKey As String) As String
 
-        AddAsClauseToDateTimeFieldsInGroupByAsNeeded(groupByFields, Schema.TollTicketMain.Fields.CloseDateTime)
+        AddAsClauseToDateTimeFieldsInGroupByAsNeeded(groupByFields, Schema.TollTicketMain.Fields.Closing_Date_Time)
         AddAsClauseToDateTimeFieldsInGroupByAsNeeded(groupByFields, Schema.TollTicketMain.Fields.StartDateTime)
         Return MyBase.DoSummaryList_SelectClauseOverrideFields(p_modelState, groupByFields, displayKey)
 
@@ -279,7 +279,7 @@ Public Class TollTicketMain
             Case Schema.TollTicketMain.Type.Single
 
                 Dim schTollSingle As New Schema.TollTicketDetail
-                searchItem = New Item(schTollSingle.Fn(Schema.TollTicketDetail.Fields.TollTicketMainGuid, False), "=", mainGuid, DbType.Guid)
+                searchItem = New Item(schTollSingle.Fn(Schema.TollTicketDetail.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
                 Dim actTollSingle As New TollTicketSingle
                 tblTollDetail = Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.TollTicketDetail)
                 tblTollDetail = actTollSingle.DoSelectWithoutDisplay(schTollSingle.TableName, searchItem, True)
@@ -294,7 +294,7 @@ Public Class TollTicketMain
             Case Schema.TollTicketMain.Type.Conference
 
                 Dim schTollConference As New Schema.ConferenceCallTicketDetail
-                searchItem = New Item(schTollConference.Fn(Schema.ConferenceCallTicketDetail.Fields.TollTicketMainGuid, False), "=", mainGuid, DbType.Guid)
+                searchItem = New Item(schTollConference.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
                 Dim actTollConference As New TollTicketConference
                 tblTollDetail = Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.ConferenceCallTicketDetail)
                 tblTollDetail = actTollConference.DoSelectWithoutDisplay(schTollConference.TableName, searchItem, True)
@@ -369,7 +369,7 @@ Public Class TollTicketMain
             ' isTcoVip is recomputed for every assignment row.
             For Each row As DataRow In tblControlAssignment.Rows
 
-                Dim oldControlNumberTicketGuid As Guid = ObjectToGuid(row.Item(schResults.Fn(Schema.ControlNumbersAssigned.Fields.ToControlNumberGuid, False)))
+                Dim oldControlNumberTicketGuid As Guid = ObjectToGuid(row.Item(schResults.Fn(Schema.ControlNumbersAssigned.Fields.Control_Number_Guid, False)))
 
                 '*   Remove Toll Ticket Control Number Assignment
                 Dim controlAssignment As New ModelState("ControlNumbersAssigned.DELETE")
@@ -377,7 +377,7 @@ Public Class TollTicketMain
                 ' The assignment is removed before its control number is updated or deleted.
                 actControlTicket.DoDelete_FromOtherDAOClass(controlAssignment)
 
-                Dim whichTCO As Guid = ObjectToGuid(row.Item(schResults.Fn(Schema.ControlNumbersAssigned.Fields.ToTCOGuid, False)))
+                Dim whichTCO As Guid = ObjectToGuid(row.Item(schResults.Fn(Schema.ControlNumbersAssigned.Fields.TCOGuid, False)))
                 If whichTCO = telephoneControlOfficerGroupGuidVIP Then
                     isTcoVip = True
                 Else
@@ -476,7 +476,7 @@ Public Class TollTicketMain
                         p_modelState.HashTable(Schema.TCOMain.Fields.TelephoneControlOfficerGroup.ToString) = dtoTCO.TelephoneControlOfficerGroup
                     End Using
 
-                    p_modelState.HashTable(Schema.ControlNumbersAssigned.Fields.ToTCOGuid.ToString) = dtoRecord.TCOGuid.Value
+                    p_modelState.HashTable(Schema.ControlNumbersAssigned.Fields.TCOGuid.ToString) = dtoRecord.TCOGuid.Value
 
                 End If
 
@@ -520,8 +520,8 @@ Public Class TollTicketMain
 
         Dim dsData As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
         Dim tblMain As DataTable = dsData.Tables(0)
-        Common.Display.Properties.SetColumnToDateAndTime(Schema.TollTicketMain.Fields.OpenDateTime.ToString, tblMain)
-        Common.Display.Properties.SetColumnToDateAndTime(Schema.TollTicketMain.Fields.CloseDateTime.ToString, tblMain)
+        Common.Display.Properties.SetColumnToDateAndTime(Schema.TollTicketMain.Fields.Opening_Date_Time.ToString, tblMain)
+        Common.Display.Properties.SetColumnToDateAndTime(Schema.TollTicketMain.Fields.Closing_Date_Time.ToString, tblMain)
 
     End Sub
 

@@ -38,7 +38,7 @@ Public Class TollTicketSingle
 
         Dim DAOBaseHelper As New DAOBaseHelper(m_actionClass, "Handles Toll Ticket Single Database processes")
         DAOBaseHelper.SourceSchema = New Schema.TollTicketDetail
-        DAOBaseHelper.ParentGuidFieldName = Schema.TollTicketDetail.Fields.TollTicketMainGuid.ToString
+        DAOBaseHelper.ParentGuidFieldName = Schema.TollTicketDetail.Fields.TTMainGUID.ToString
         DAOBaseHelper.Displays.InsertUpdate = "TollTicketSingle.InsertUpdate"
         DAOBaseHelper.Displays.ListClass = m_actionClass.DisplayList
         DAOBaseHelper.UpdateActionAllowsAllChanges = True
@@ -96,7 +96,7 @@ Public Class TollTicketSingle
         Dim sch As New Schema.TollTicketDetail
         Dim ds As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
         Dim tblDetail As DataTable = ds.Tables(0)
-        Common.Display.Properties.SetColumnToDateAndTime(sch.Fn(Schema.TollTicketDetail.Fields.SttEndDate, False), tblDetail)
+        Common.Display.Properties.SetColumnToDateAndTime(sch.Fn(Schema.TollTicketDetail.Fields.Connection_Made_TimeStamp, False), tblDetail)
 
     End Sub
 

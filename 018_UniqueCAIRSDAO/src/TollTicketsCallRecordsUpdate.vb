@@ -192,7 +192,7 @@ Public Class TollTicketsCallRecordsUpdate
                     ' tickets, before the batch update below runs.
                     Unique.Meta.Process.DbPause.CheckPauseOrShutdown()
                     'Start building the detail table with in-sync Bill To Numbers and CallRecordGUIDs
-                    Dim MainGUID As Guid = GuidHelper.ObjectToGuid(drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.TollTicketMainGUID, False)))
+                    Dim MainGUID As Guid = GuidHelper.ObjectToGuid(drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.TTMainGUID, False)))
                     Dim closeDateTime As Date = GetClosingTimeFromTTMain(MainGUID)
                     Dim TCOGUID As Guid
                     ' These start as Guid.Empty. If no account association is found they are
@@ -201,7 +201,7 @@ Public Class TollTicketsCallRecordsUpdate
                     Dim BACGUID As Guid = Nothing
                     Dim OrgGUID As Guid = Nothing
                     With objTCO
-                        Item = New Search.Item(.Fn(Schema.ControlNumbersAssigned.Fields.TollTicketMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                        Item = New Search.Item(.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                         Dim dtITCO As DataTable = DoSelectWithoutDisplay(.TableName, Item, True, Nothing, 0, "*", Nothing, False)
                         ' A ticket with no control number row is skipped and stays unlinked, so a
                         ' later run picks it up once the row exists. Only the first control number
@@ -216,13 +216,13 @@ Public Class TollTicketsCallRecordsUpdate
 
                     End With
                     drDetail = dtDetail.NewRow
-                    drDetail(DetailRecord.Called_Number.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.CalledNumber, False))
+                    drDetail(DetailRecord.Called_Number.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.Called_Number, False))
                     ' The connect time comes from the detail and the close time from the main
                     ' ticket's ReceivedDate, so the match window runs from the detail's opening to
                     ' the main ticket's receipt.
                     drDetail(DetailRecord.UTC_Connect_DateTime.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTCOpeningTime, False))
                     drDetail(DetailRecord.UTC_Closed_DateTime.ToString) = closeDateTime
-                    WriteLogMessage("Common data record: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.CalledNumber, False)).ToString & _
+                    WriteLogMessage("Common data record: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.Called_Number, False)).ToString & _
                                     " Open: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTCOpeningTime, False)).ToString & _
                                     " Close: " & closeDateTime.ToString, "ProcessRegularTollTicket", "Toll Tickets")
                     drDetail(DetailRecord.If_Conference_Is_Detail.ToString) = IfConferenceIsDetail.NotConference
@@ -314,7 +314,7 @@ Public Class TollTicketsCallRecordsUpdate
                         dtDetailTT = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
                         If dtDetailTT Is Nothing OrElse dtDetailTT.Rows.Count = 0 Then Continue For
                         'get the main gUID GUID for billing
-                        Dim MainGUID As Guid = GuidHelper.ObjectToGuid(dtDetailTT.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.TollTicketMainGUID, False)))
+                        Dim MainGUID As Guid = GuidHelper.ObjectToGuid(dtDetailTT.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False)))
                         If MainGUID = Guid.Empty Then Continue For
                         Dim objMain As New Schema.TollTicketMain
                         item = New Search.Item(objMain.Fn(Schema.TollTicketMain.Fields.PKID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
@@ -338,7 +338,7 @@ Public Class TollTicketsCallRecordsUpdate
                         'Get a tco guid for each participant; each participant is assigned a tco number.
                         'Replace billing entity in detail record with tco and other stuff.
                         If tollTicketstatus = Schema.TollTicketMain.Status.Completed Then
-                            item = New Search.Item(objTCO.Fn(Schema.ControlNumbersAssigned.Fields.TollTicketMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                            item = New Search.Item(objTCO.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                             Dim dtITCO As DataTable = DoSelectWithoutDisplay(objTCO.TableName, item, True, Nothing, 0, "*", Nothing, False)
                             ' Unlike the regular path, a missing control number row throws here
                             ' and ends the whole run.
@@ -676,7 +676,7 @@ Public Class TollTicketsCallRecordsUpdate
             With objConfTT
                 Dim item As New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                 Dim dtDetailTT As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
-                Dim MainGUID As Guid = GuidHelper.ObjectToGuid(dtDetailTT.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.TollTicketMainGUID, False)))
+                Dim MainGUID As Guid = GuidHelper.ObjectToGuid(dtDetailTT.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False)))
                 Dim closeDateTime0 As DateTime = GetClosingTimeFromTTMain(MainGUID)
                 ' GetClosingTimeFromTTMain already returns a UTC value, so this second conversion
                 ' leaves it unchanged.
@@ -685,7 +685,7 @@ Public Class TollTicketsCallRecordsUpdate
                 Dim BACOrgGUID As Guid
                 Dim OrgGUIDTT As Guid
                 With objTCO
-                    item = New Search.Item(.Fn(Schema.ControlNumbersAssigned.Fields.TollTicketMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                    item = New Search.Item(.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                     Dim dtITCO As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
                     TCOGUID = GuidHelper.ObjectToGuid(dtITCO.Rows(0)(.Fn(Schema.ControlNumbersAssigned.Fields.TCOGUID, False)))
                 End With
@@ -749,11 +749,11 @@ Public Class TollTicketsCallRecordsUpdate
         drDetail(DetailRecord.Record_To_Update_Guid.ToString) = confCallGUID
         drDetail(DetailRecord.Toll_Ticket_Type.ToString) = TollTicketType.Conference
         drDetail(DetailRecord.If_Conference_Is_Detail.ToString) = IfConferenceIsDetail.Yes
-        Dim MainGUID0 As Guid = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.TollTicketMainGUID, False)))
+        Dim MainGUID0 As Guid = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False)))
         'require the conference call organizer to pay.
         Dim TCOGUID0 As Guid
         With objTCO
-            Dim item = New Search.Item(.Fn(Schema.ControlNumbersAssigned.Fields.TollTicketMainGUID, False), "=", MainGUID0, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+            Dim item = New Search.Item(.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", MainGUID0, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
             Dim dtITCO As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
             TCOGUID0 = GuidHelper.ObjectToGuid(dtITCO.Rows(0)(.Fn(Schema.ControlNumbersAssigned.Fields.TCOGUID, False)))
         End With
@@ -886,7 +886,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim item As New Search.Item(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", confDetailGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
         Dim dt As DataTable = DoSelectWithoutDisplay(objTTConf.TableName, item, True, Nothing, 0, "*", Nothing, False)
         If dt.Rows.Count > 0 Then
-            dt.Rows(0)(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.CallTicketCallRecordStatus, False)) = CRUpdateStatus
+            dt.Rows(0)(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.Participants_Call_Record_Status, False)) = CRUpdateStatus
             DoUpdateWithoutDisplay(dt, Nothing)
         End If
     End Sub
@@ -902,7 +902,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim item As New Search.Item(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", confDetailGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
         Dim dt As DataTable = DoSelectWithoutDisplay(objTTConf.TableName, item, True, Nothing, 0, "*", Nothing, False)
         If dt.Rows.Count > 0 Then
-            dt.Rows(0)(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.CallTicketCallRecordStatus, False)) = CRUpdateStatus
+            dt.Rows(0)(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.Participants_Call_Record_Status, False)) = CRUpdateStatus
             DoUpdateWithoutDisplay(dt, Nothing)
         End If
     End Sub
@@ -950,7 +950,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim item As Search.Item
 
         For Each drDetail As DataRow In dtDetail.Rows
-            mainGuid = GuidHelper.ObjectToGuid(drDetail(objDetail.Fn(Schema.TollTicketDetail.Fields.TollTicketMainGUID, False)))
+            mainGuid = GuidHelper.ObjectToGuid(drDetail(objDetail.Fn(Schema.TollTicketDetail.Fields.TTMainGUID, False)))
             item = New Search.Item(objMain.Fn(Schema.TollTicketMain.Fields.PKID, False), "=", mainGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
             dtCallTicketMain = DoSelectWithoutDisplay(objMain.TableName, item, True, Nothing, 0, "*", Nothing, False)
             ' Rows whose main ticket is missing or not Completed are dropped. Copying ItemArray
@@ -974,9 +974,9 @@ Public Class TollTicketsCallRecordsUpdate
             m_logger.MessagePrefix = "Toll Tickets - "
         End If
         ' Nothing is written unless the logger's level is Debug.
-        If m_logger.NotificationLevel = DTO.Table.ServiceManagerLogging.NotificationLevel.Debug Then
+        If m_logger.NotificationLevel = DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic Then
             m_logger.UpdateFailureMessage(New Exception(message), methodName, additionalInfo)
-            m_logger.UpdateMessage(message, DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+            m_logger.UpdateMessage(message, DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
         End If
     End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 		Dim helper As New DAOBase.DAOBaseHelper(m_actionClass, "Settings for monitoring UCE collection frequency")
 		helper.ParentGuidFieldName = m_actionClass.DisplayList.ParentGUIDFieldName
 		helper.SourceSchema = New Common.Schema.UCECollectionMonitor
-		helper.Displays.InsertUpdate = Common.Display.Keys.UCECollectionMonitor.InsertUpdate_DisplayKey
+		helper.Displays.InsertUpdate = Common.Display.Keys.UCECollectionMonitor.InsertUpdate
 		helper.Displays.ListClass = m_actionClass.DisplayList
 		Return helper
 	End Function
@@ -69,8 +69,8 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 
 			If collectionMonitorTable.Rows.Count > 0 Then
 				For Each monitorDR As DataRow In collectionMonitorTable.Rows
-					Dim startTime As DateTime = CType(monitorDR(schema.Fn(Common.Schema.UCECollectionMonitor.Fields.StartTime)), DateTime)
-					Dim endTime As DateTime = CType(monitorDR(schema.Fn(Common.Schema.UCECollectionMonitor.Fields.EndTime)), DateTime)
+					Dim startTime As DateTime = CType(monitorDR(schema.Fn(Common.Schema.UCECollectionMonitor.Fields.Start_Time)), DateTime)
+					Dim endTime As DateTime = CType(monitorDR(schema.Fn(Common.Schema.UCECollectionMonitor.Fields.End_Time)), DateTime)
 
 					' Both window ends are inclusive.
 					If curTime >= startTime AndAlso curTime <= endTime Then
@@ -97,10 +97,10 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 							ds3.Tables.Add(Common.Schema.Helpers.Utility.GetDataTableFromSchema(eventSchema, True, False))
 							Dim newRow As DataRow = ds3.Tables(eventSchema.TableName).NewRow
 							With newRow
-								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.UCEEventGUID)) = System.Guid.NewGuid
-								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.ErrorMessage)) = "Call has not been collected within time constraints"
+								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.GUID)) = System.Guid.NewGuid
+								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message)) = "Call has not been collected within time constraints"
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.EventTime)) = System.DateTime.Now()
-								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.EventType)) =
+								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message_Type)) =
 								  Unique.CAIRS.Common.Schema.UCEEvent.EventType.Error
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.UCEStateGUID)) =
 								  stateGuid

@@ -43,7 +43,7 @@ Public Class UCEEvent
     Dim t_dataSet As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
 
     ' The list output shows eventDate as a full date and time.
-    CAIRS.Common.Display.Properties.ColumnDataFormat(t_dataSet.Tables("UCE_Events").Columns(Common.Schema.UCEEvent.Fields.eventDate.ToString)) = DataFormat.eDateTime
+    CAIRS.Common.Display.Properties.ColumnDataFormat(t_dataSet.Tables("UCE_Events").Columns(Common.Schema.UCEEvent.Fields.Message_Date_Time.ToString)) = DataFormat.DateAndTime
 
   End Sub
 
@@ -74,7 +74,7 @@ Public Class UCEEvent
       ' The SQL text ends with ">" because the parameter is appended straight after it, so these
       ' two calls must stay in this order. datediff(d, ...) counts day boundaries crossed: with
       ' 30, an event 31 boundaries back is deleted and one 30 back is kept.
-      builder.AddRawSQLText(String.Format("delete from {0} where datediff(d, {1}, getdate()) > ", t_schema.TableName, t_schema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventDate, False)))
+      builder.AddRawSQLText(String.Format("delete from {0} where datediff(d, {1}, getdate()) > ", t_schema.TableName, t_schema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Date_Time, False)))
       ' Sent as Int16, so the configured day count must fit that range.
       builder.AddSQLParameter("DateTimeDiff", max_day, DbType.Int16)
 

@@ -56,10 +56,10 @@ Public Class UCEState
     If p_modelState.HashTable.ContainsKey("SearchController_SearchGroup") Then
       t_Group = CType(p_modelState.HashTable("SearchController_SearchGroup"), Search.Group)
     Else
-      t_Group = New Search.Group(SearchOperator.eAnd)
+      t_Group = New Search.Group(SearchOperator.[AND])
     End If
 
-    t_Group.AddItemToSearch(New Item(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False), "<>", CAIRS.Common.Schema.UCEState.UCEStatus.OK, DbType.Byte, "", SimpleSqlFunctionType.None))
+    t_Group.AddItemToSearch(New Item(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), "<>", CAIRS.Common.Schema.UCEState.UCEStatus.OK, DbType.Byte, "", SimpleSqlFunctionType.None))
 
     Dim t_ModelState As New ModelState("UCEState.LIST")
     t_ModelState.HashTable("SearchController_SearchGroup") = t_Group
@@ -82,7 +82,7 @@ Public Class UCEState
 
       Dim tModelState As New ModelState("UCEEvent.LIST")
       ' Restricts the event list to this UCE, keyed by the eventUceFK field name.
-      tModelState.HashTable.Add(tEvent.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventUceFK, False), t_DataRow(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)))
+      tModelState.HashTable.Add(tEvent.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False), t_DataRow(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)))
       tDao.ProcessRequest(tModelState, m_UserPrivs)
 
       ' Starts True, so a UCE with no events at all is also removed.
@@ -90,7 +90,7 @@ Public Class UCEState
       Dim t_DataSet1 As DataSet = CType(tModelState.HashTable("DataSet"), DataSet)
       Dim t_DataTable1 As DataTable = t_DataSet1.Tables(tEvent.TableName)
       For Each t_DataRow1 As DataRow In t_DataTable1.Rows
-        If ConvHelper.TryInteger(t_DataRow1(tEvent.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventType, False)), 0) >= displayLevel Then
+        If ConvHelper.TryInteger(t_DataRow1(tEvent.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)), 0) >= displayLevel Then
           DisplayError = False
           Exit For
         End If
@@ -125,9 +125,9 @@ Public Class UCEState
       ' unit silent just over 15 minutes is flagged.
       If DateDiff(DateInterval.Minute, t_lastChanged, t_currentTime) > 15L Then
         ' A unit already in Error is skipped, so each outage logs only one failure event.
-        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)), Byte) <> CAIRS.Common.Schema.UCEState.UCEStatus.Error Then
+        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), Byte) <> CAIRS.Common.Schema.UCEState.UCEStatus.Error Then
           ' Changes only the DataSet row; the database is written by the update at the end.
-          t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.Error
+          t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.Error
 
           Dim updateEvent As New ModelState("UCEEvent.UPDATE")
           Dim t_DataSet1 As New DataSet
@@ -138,13 +138,13 @@ Public Class UCEState
           Dim t_DataRow As DataRow = t_DataSet1.Tables(t_eventSchema.TableName).NewRow
 
           With t_DataRow
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventPK, False)) = Guid.NewGuid
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventText, False)) = "UCE has been unresponsive for longer than 15 minutes"
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventDate, False)) = Date.Now
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventType, False)) = CAIRS.Common.Schema.UCEEvent.EventType.CommunicationsFailure
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventUceFK, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False))
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.GUID, False)) = Guid.NewGuid
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = "UCE has been unresponsive for longer than 15 minutes"
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Date_Time, False)) = Date.Now
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)) = CAIRS.Common.Schema.UCEEvent.EventType.CommunicationsFailure
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False))
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventLevel, False)) = False
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.UceEventName, False)) = String.Empty
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = String.Empty
           End With
 
           t_DataSet1.Tables(t_eventSchema.TableName).Rows.Add(t_DataRow)
@@ -154,16 +154,16 @@ Public Class UCEState
           t_eventDao.ProcessRequest(updateEvent, userPrivs)
         End If
       Else
-        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)), Byte) = CAIRS.Common.Schema.UCEState.UCEStatus.Error Then
+        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), Byte) = CAIRS.Common.Schema.UCEState.UCEStatus.Error Then
           Dim t_eventSchema As New CAIRS.Common.Schema.UCEEvent
           Dim t_eventDao As New CAIRS.DAO.UCEEvent
           Dim t_EventsListState As New ModelState("UCEEvent.LIST")
 
-          Dim t_eventSearchGroup As New Search.Group(SearchOperator.eAnd)
-          t_eventSearchGroup.AddItemToSearch(New Search.Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventUceFK, False), "=", t_row(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventUceFK, False)), DbType.Guid, "", SimpleSqlFunctionType.None))
-          Dim t_subGroupTypeSearch As Search.Group = New Search.Group(SearchOperator.eOr)
-          t_subGroupTypeSearch.AddItemToSearch(New Search.Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventType, False), "=", CAIRS.Common.Schema.UCEEvent.EventType.Software, DbType.Byte, "", SimpleSqlFunctionType.None))
-          t_subGroupTypeSearch.AddItemToSearch(New Search.Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventType, False), "=", CAIRS.Common.Schema.UCEEvent.EventType.Usage, DbType.Byte, "", SimpleSqlFunctionType.None))
+          Dim t_eventSearchGroup As New Search.Group(SearchOperator.[AND])
+          t_eventSearchGroup.AddItemToSearch(New Search.Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False), "=", t_row(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)), DbType.Guid, "", SimpleSqlFunctionType.None))
+          Dim t_subGroupTypeSearch As Search.Group = New Search.Group(SearchOperator.[OR])
+          t_subGroupTypeSearch.AddItemToSearch(New Search.Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False), "=", CAIRS.Common.Schema.UCEEvent.EventType.Software, DbType.Byte, "", SimpleSqlFunctionType.None))
+          t_subGroupTypeSearch.AddItemToSearch(New Search.Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False), "=", CAIRS.Common.Schema.UCEEvent.EventType.Usage, DbType.Byte, "", SimpleSqlFunctionType.None))
           t_eventSearchGroup.AddGroupToSearch(t_subGroupTypeSearch)
 
           t_EventsListState.HashTable("SearchController_SearchGroup") = t_eventSearchGroup
@@ -173,9 +173,9 @@ Public Class UCEState
           ' The search has no date limit, so any stored Software or Usage event for the unit
           ' yields Warning.
           If t_dataSet1.Tables(t_eventSchema.TableName).Rows.Count > 0 Then
-            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.Warning 'there is a parent warning
+            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.Warning 'there is a parent warning
           Else
-            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.OK
+            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.OK
           End If
 
           Dim updateEvent As New ModelState("UCEEvent.UPDATE")
@@ -184,13 +184,13 @@ Public Class UCEState
           Dim t_DataRow As DataRow = t_DataSet2.Tables(t_eventSchema.TableName).NewRow
 
           With t_DataRow
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventPK, False)) = Guid.NewGuid
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventText, False)) = "UCE has been discovered after previously being reported as not responding"
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventDate, False)) = Date.Now
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventType, False)) = CAIRS.Common.Schema.UCEEvent.EventType.CommunicationsFix
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventUceFK, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False))
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.GUID, False)) = Guid.NewGuid
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = "UCE has been discovered after previously being reported as not responding"
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Date_Time, False)) = Date.Now
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)) = CAIRS.Common.Schema.UCEEvent.EventType.CommunicationsFix
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False))
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventLevel, False)) = True
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.UceEventName, False)) = " "
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = " "
           End With
 
           t_DataSet2.Tables(t_eventSchema.TableName).Rows.Add(t_DataRow)
@@ -222,12 +222,12 @@ Public Class UCEState
       Using t_dao As New DAOHelper(Nothing, Nothing, Nothing)
         For Each t_DataRow As DataRow In t_dataTable.GetChanges(DataRowState.Modified).Rows
 
-          If CByte(t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False))) <> CByte(t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False), DataRowVersion.Original)) Then
+          If CByte(t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False))) <> CByte(t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), DataRowVersion.Original)) Then
             Dim builder As New DAOHelper.DAOCommandBuilder(t_dao)
             ' Text and parameters are appended in SQL order; each parameter follows its "="
             ' directly.
-            builder.AddRawSQLText(String.Format("update {0} set {1} = ", t_Schema.TableName, t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)))
-            builder.AddSQLParameter(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False), t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceStatus, False)), DbType.Byte)
+            builder.AddRawSQLText(String.Format("update {0} set {1} = ", t_Schema.TableName, t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)))
+            builder.AddSQLParameter(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), DbType.Byte)
             builder.AddRawSQLText(String.Format(" where {0} = ", t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)))
             builder.AddSQLParameter(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False), t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)), DbType.Guid)
 

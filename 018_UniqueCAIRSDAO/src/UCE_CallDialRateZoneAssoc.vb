@@ -350,12 +350,12 @@ Public Class UCE_CallDialRateZoneAssoc
 
         Dim cb As New DAOHelper.DAOCommandBuilder(m_daoHelper)
         cb.AddRawSQLText("UPDATE UCE_ZoneTimes SET ")
-        cb.AddRawSQLText(Schema.UCE_ZoneTimes.Fields.StartTime.ToString & "=")
+        cb.AddRawSQLText(Schema.UCE_ZoneTimes.Fields.Start_Time.ToString & "=")
         ' These dates are only initial parameter values. Callers set StartTime, EndTime and
         ' zoneTimeGUID before every run.
-        cb.AddSQLParameter(Schema.UCE_ZoneTimes.Fields.StartTime.ToString, #1/1/1900#, DbType.DateTime)
-        cb.AddRawSQLText("," & Schema.UCE_ZoneTimes.Fields.EndTime.ToString & "=")
-        cb.AddSQLParameter(Schema.UCE_ZoneTimes.Fields.EndTime.ToString, #1/1/1900 11:59:59 PM#, DbType.DateTime)
+        cb.AddSQLParameter(Schema.UCE_ZoneTimes.Fields.Start_Time.ToString, #1/1/1900#, DbType.DateTime)
+        cb.AddRawSQLText("," & Schema.UCE_ZoneTimes.Fields.End_Time.ToString & "=")
+        cb.AddSQLParameter(Schema.UCE_ZoneTimes.Fields.End_Time.ToString, #1/1/1900 11:59:59 PM#, DbType.DateTime)
         cb.AddRawSQLText(" WHERE ")
         ' This is added third, so the row Guid is parameter 2.
         cb.AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
@@ -663,7 +663,7 @@ Public Class UCE_CallDialRateZoneAssoc
     Dim cb As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(myDAO)
 
 
-    cb.AddRawSQLText("Select " & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.GUID) & "," & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.StartTime) & "," & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.EndTime))
+    cb.AddRawSQLText("Select " & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.GUID) & "," & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.Start_Time) & "," & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.End_Time))
     cb.AddRawSQLText(" FROM " & sdaTemp.TableName)
     Dim dbCmd As DbCommand = cb.BuildDbCommand(True)
     Dim dsData As New DataSet
@@ -675,8 +675,8 @@ Public Class UCE_CallDialRateZoneAssoc
         Dim temp As Guid = GuidHelper.ObjectToGuid(drData.Item(sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.GUID)))
         ' A NULL start or end time makes CDate throw. That stops the whole repair, and rows
         ' updated before it keep their new values.
-        Dim tempDate As DateTime = CDate(drData.Item(sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.StartTime)))
-        Dim tempDate2 As DateTime = CDate(drData.Item(sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.EndTime)))
+        Dim tempDate As DateTime = CDate(drData.Item(sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.Start_Time)))
+        Dim tempDate2 As DateTime = CDate(drData.Item(sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.End_Time)))
 
         'remove date parts
         Dim newdate As DateTime = DateTime.Parse("1/1/1900 " & tempDate.ToString("HH:mm:ss"))

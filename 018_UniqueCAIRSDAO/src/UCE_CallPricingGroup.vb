@@ -25,7 +25,7 @@ Public Class UCE_CallPricingGroup
 		impactSettings.SourceSchema = schema
 
 		' Lists are ordered by the group's Name field.
-		impactSettings.PrimarySortField = schema.Fields._Name.ToString
+		impactSettings.PrimarySortField = schema.Fields.Name.ToString
 
 		impactSettings.Displays.InsertUpdate = "UCE_CallPricingGroup.InsertUpdate"
 		impactSettings.Displays.List = "UCE_CallPricingGroup.List"

@@ -22,13 +22,13 @@ Public Class UCE_CallTypePricing
 		impactSettings.SourceSchema = schema
 
 		' Rows are listed in Type_Group order within their pricing group.
-		impactSettings.PrimarySortField = schema.Fields._Type_Group.ToString
+		impactSettings.PrimarySortField = schema.Fields.CallTypeGUID.ToString
 
 		impactSettings.Displays.InsertUpdate = "UCE_CallTypePricing.InsertUpdate"
 		impactSettings.Displays.List = "UCE_CallTypePricing.List"
 
 		' Each pricing row belongs to one pricing group, linked through Pricing_Group_ID.
-		impactSettings.ParentGuidFieldName = schema.Fields._Pricing_Group_ID.ToString
+		impactSettings.ParentGuidFieldName = schema.Fields.CallPricingGroupGUID.ToString
 
 		Return impactSettings
 	End Function

@@ -22,7 +22,7 @@ Public Class UCE_CallTypes
 		Dim schema As Common.Schema.UCE_CallTypes = New Common.Schema.UCE_CallTypes
 		impactSettings.SourceSchema = schema
 
-		impactSettings.PrimarySortField = schema.Fields._Display.ToString
+		impactSettings.PrimarySortField = schema.Fields.Call_Type.ToString
 
 		impactSettings.Displays.InsertUpdate = "UCE_CallTypes.InsertUpdate"
 		impactSettings.Displays.List = "UCE_CallTypes.List"

@@ -163,10 +163,10 @@ Public Class UCE_CustomActions
 
         Dim dtCallPricingGroup As DataTable = GetUCE_CallPricingGroup()
         Dim drCallPricingGroup As DataRow
-        Dim schCallPricingGroup As New UCE_CallPricingGroup
+        Dim schCallPricingGroup As New Common.Schema.UCE_CallPricingGroup
         Dim dtCallDialRateZoneAssoc As DataTable = GetUCE_CallDialRateZoneAssoc_Blank()
         Dim drCallDialRateZoneAssoc As DataRow
-        Dim schCallDialRateZoneAssoc As New UCE_CallDialRateZoneAssoc
+        Dim schCallDialRateZoneAssoc As New Common.Schema.UCE_CallDialRateZoneAssoc
 
         Dim nextCallPricingGroupGuid As Guid
 
@@ -194,11 +194,11 @@ Public Class UCE_CustomActions
                 ' One row for each existing call pricing group, so the same entry is linked to
                 ' every group.
                 For Each drCallPricingGroup In dtCallPricingGroup.Rows
-                    nextCallPricingGroupGuid = drCallPricingGroup(schCallPricingGroup.Fn(UCE_CallPricingGroup.Fields.GUID))
+                    nextCallPricingGroupGuid = drCallPricingGroup(schCallPricingGroup.Fn(Common.Schema.UCE_CallPricingGroup.Fields.GUID))
                     drCallDialRateZoneAssoc = dtCallDialRateZoneAssoc.NewRow
-                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID)) = nextCallPricingGroupGuid
-                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID)) = thisDialCodeGUID
-                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID)) = thisZoneGUID
+                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID)) = nextCallPricingGroupGuid
+                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID)) = thisDialCodeGUID
+                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID)) = thisZoneGUID
                     dtCallDialRateZoneAssoc.Rows.Add(drCallDialRateZoneAssoc)
                 Next
             Loop
@@ -222,10 +222,10 @@ Public Class UCE_CustomActions
 
         Dim dtDialCodes As DataTable = GetUCE_DialCodes()
         Dim drDialCodes As DataRow
-        Dim schDialCodes As New UCE_DialCodes
+        Dim schDialCodes As New Common.Schema.UCE_DialCodes
         Dim dtCallDialRateZoneAssoc As DataTable = GetUCE_CallDialRateZoneAssoc_Blank()
         Dim drCallDialRateZoneAssoc As DataRow
-        Dim schCallDialRateZoneAssoc As New UCE_CallDialRateZoneAssoc
+        Dim schCallDialRateZoneAssoc As New Common.Schema.UCE_CallDialRateZoneAssoc
 
         Dim thisDialCodeGuid As Guid
         Dim thisZoneGuid As Guid
@@ -233,12 +233,12 @@ Public Class UCE_CustomActions
         ' No dial codes means no rows and no database write.
         If dtDialCodes.Rows.Count > 0 Then
             For Each drDialCodes In dtDialCodes.Rows
-                thisDialCodeGuid = drDialCodes(schDialCodes.Fn(UCE_DialCodes.Fields.GUID))
-                thisZoneGuid = drDialCodes(schDialCodes.Fn(UCE_DialCodes.Fields.RateID))
+                thisDialCodeGuid = drDialCodes(schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.GUID))
+                thisZoneGuid = drDialCodes(schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.RateID))
                 drCallDialRateZoneAssoc = dtCallDialRateZoneAssoc.NewRow
-                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID)) = thisCallPricingGroupGuid
-                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID)) = thisZoneGuid
-                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID)) = thisDialCodeGuid
+                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID)) = thisCallPricingGroupGuid
+                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID)) = thisZoneGuid
+                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID)) = thisDialCodeGuid
                 dtCallDialRateZoneAssoc.Rows.Add(drCallDialRateZoneAssoc)
             Next
 
@@ -804,11 +804,11 @@ Public Class UCE_CustomActions
 
             Dim dtCallPricingGroup As DataTable = GetUCE_CallPricingGroup()
             Dim drCallPricingGroup As DataRow
-            Dim schCallPricingGroup As New UCE_CallPricingGroup
+            Dim schCallPricingGroup As New Common.Schema.UCE_CallPricingGroup
             Dim thisCallPricingGroupGUID As Guid
 
             For Each drCallPricingGroup In dtCallPricingGroup.Rows
-                thisCallPricingGroupGUID = GuidHelper.ObjectToGuid(drCallPricingGroup(schCallPricingGroup.Fn(UCE_CallPricingGroup.Fields.GUID)))
+                thisCallPricingGroupGUID = GuidHelper.ObjectToGuid(drCallPricingGroup(schCallPricingGroup.Fn(Common.Schema.UCE_CallPricingGroup.Fields.GUID)))
                 ' Only the call pricing group chosen for the import gets the file's rate group
                 ' and zone group. All other groups go to the Else branch.
                 If thisCallPricingGroupGUID = selectedCallPricingGroupGUID Then
@@ -1006,17 +1006,17 @@ Public Class UCE_CustomActions
     Private Function GetUCE_CallDialRateZoneAssoc_BlankCommand(ByVal doHelper As DAOHelper) As DbCommand
         ' Used both to fill the table new rows are added to and as the adapter's select when
         ' saving them, so both uses depend on this one query.
-        Dim sch As New UCE_CallDialRateZoneAssoc
+        Dim sch As New Common.Schema.UCE_CallDialRateZoneAssoc
         With New DAOHelper.DAOCommandBuilder(doHelper)
             .AddRawSQLText("SELECT * From " & sch.TableName)
             .AddRawSQLText(" WHERE ")
-            .AddSQLExpression(sch.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
+            .AddSQLExpression(sch.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
             Return .BuildDbCommand
         End With
     End Function
 
     Private Function GetUCE_DialCodesCommand(ByVal doHelper As DAOHelper) As DbCommand
-        Dim sch As New UCE_DialCodes
+        Dim sch As New Common.Schema.UCE_DialCodes
         With New DAOHelper.DAOCommandBuilder(doHelper)
             .AddRawSQLText("SELECT * From " & sch.TableName)
             Return .BuildDbCommand(True)
@@ -1024,7 +1024,7 @@ Public Class UCE_CustomActions
     End Function
 
     Private Function GetUCE_CallPricingGroupCommand(ByVal doHelper As DAOHelper) As DbCommand
-        Dim sch As New UCE_CallPricingGroup
+        Dim sch As New Common.Schema.UCE_CallPricingGroup
         With New DAOHelper.DAOCommandBuilder(doHelper)
             .AddRawSQLText("SELECT * From " & sch.TableName)
             Return .BuildDbCommand(True)
@@ -1349,7 +1349,7 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypes As New UCE_CallTypes
+            Private m_schCallTypes As New Common.Schema.UCE_CallTypes
 
             ''' <summary>
             ''' The SQL is built once here, and each execution only changes the parameter value.
@@ -1357,14 +1357,14 @@ Public Class UCE_CustomActions
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schCallTypes.Fn(UCE_CallTypes.Fields.GUID, True) & " FROM UCE_CallTypes")
+                    .AddRawSQLText("SELECT " & m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.GUID, True) & " FROM UCE_CallTypes")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schCallTypes.Fn(UCE_CallTypes.Fields.CallType), "=", String.Empty, DbType.String)
+                    .AddSQLExpression(m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.CallType), "=", String.Empty, DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallTypes() As UCE_CallTypes
+            Public ReadOnly Property SchCallTypes() As Common.Schema.UCE_CallTypes
                 Get
                     Return m_schCallTypes
                 End Get
@@ -1416,19 +1416,19 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schDialCodesGroup As New UCE_DialCodesGroup
+            Private m_schDialCodesGroup As New Common.Schema.UCE_DialCodesGroup
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schDialCodesGroup.Fn(UCE_DialCodesGroup.Fields.GUID, True) & " FROM UCE_DialCodesGroup")
+                    .AddRawSQLText("SELECT " & m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.GUID, True) & " FROM UCE_DialCodesGroup")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schDialCodesGroup.Fn(UCE_DialCodesGroup.Fields.DialCodesGroup), "=", String.Empty, DbType.String)
+                    .AddSQLExpression(m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.DialCodesGroup), "=", String.Empty, DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchDialCodesGroup() As UCE_DialCodesGroup
+            Public ReadOnly Property SchDialCodesGroup() As Common.Schema.UCE_DialCodesGroup
                 Get
                     Return m_schDialCodesGroup
                 End Get
@@ -1478,22 +1478,22 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypePricing As New UCE_CallTypePricing
+            Private m_schCallTypePricing As New Common.Schema.UCE_CallTypePricing
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.GUID, True) & " FROM UCE_CallTypePricing")
+                    .AddRawSQLText("SELECT " & m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.GUID, True) & " FROM UCE_CallTypePricing")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.CallTypesGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypesGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallTypePricing() As UCE_CallTypePricing
+            Public ReadOnly Property SchCallTypePricing() As Common.Schema.UCE_CallTypePricing
                 Get
                     Return m_schCallTypePricing
                 End Get
@@ -1561,7 +1561,7 @@ Public Class UCE_CustomActions
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("SELECT " & m_schRateGroups.Fn(UCE_RateGroups.Fields.GUID, True) & " FROM UCE_RateGroups")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schRateGroups.Fn(UCE_RateGroups.Fields.RateGroup), "=", "", DbType.String)
+                    .AddSQLExpression(m_schRateGroups.Fn(UCE_RateGroups.Fields.Rate_Group), "=", "", DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
@@ -1678,22 +1678,22 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schRates As New UCE_Rates
+            Private m_schRates As New Common.Schema.UCE_Rates
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schRates.Fn(UCE_Rates.Fields.GUID, True) & " FROM UCE_Rates")
+                    .AddRawSQLText("SELECT " & m_schRates.Fn(Common.Schema.UCE_Rates.Fields.GUID, True) & " FROM UCE_Rates")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schRates.Fn(UCE_Rates.Fields.RateGroupsGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.RateGroupsGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schRates.Fn(UCE_Rates.Fields.RateTypesGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.RateTypesGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchRates() As UCE_Rates
+            Public ReadOnly Property SchRates() As Common.Schema.UCE_Rates
                 Get
                     Return m_schRates
                 End Get
@@ -1759,7 +1759,7 @@ Public Class UCE_CustomActions
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("SELECT " & m_schZoneGroups.Fn(UCE_ZoneGroups.Fields.GUID, True) & " FROM UCE_ZoneGroups")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schZoneGroups.Fn(UCE_ZoneGroups.Fields.ZoneGroups), "=", "", DbType.String)
+                    .AddSQLExpression(m_schZoneGroups.Fn(UCE_ZoneGroups.Fields.Zone_Group), "=", "", DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
@@ -1814,22 +1814,22 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schZoneTimes As New UCE_ZoneTimes
+            Private m_schZoneTimes As New Common.Schema.UCE_ZoneTimes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.GUID, True) & " FROM UCE_ZoneTimes")
+                    .AddRawSQLText("SELECT " & m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.GUID, True) & " FROM UCE_ZoneTimes")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.ZoneGroupsGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.ZoneGroupsGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.RateTypesGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.RateTypesGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchZoneTimes() As UCE_ZoneTimes
+            Public ReadOnly Property SchZoneTimes() As Common.Schema.UCE_ZoneTimes
                 Get
                     Return m_schZoneTimes
                 End Get
@@ -1887,22 +1887,22 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schDialCodes As New UCE_DialCodes
+            Private m_schDialCodes As New Common.Schema.UCE_DialCodes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schDialCodes.Fn(UCE_DialCodes.Fields.GUID, True) & " FROM UCE_DialCodes")
+                    .AddRawSQLText("SELECT " & m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.GUID, True) & " FROM UCE_DialCodes")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schDialCodes.Fn(UCE_DialCodes.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schDialCodes.Fn(UCE_DialCodes.Fields.Code), "=", String.Empty, DbType.String)
+                    .AddSQLExpression(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.Code), "=", String.Empty, DbType.String)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchDialCodes() As UCE_DialCodes
+            Public ReadOnly Property SchDialCodes() As Common.Schema.UCE_DialCodes
                 Get
                     Return m_schDialCodes
                 End Get
@@ -1960,25 +1960,25 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallDialRateZoneAssoc As New UCE_CallDialRateZoneAssoc
+            Private m_schCallDialRateZoneAssoc As New Common.Schema.UCE_CallDialRateZoneAssoc
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                    .AddRawSQLText("SELECT " & m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.GUID, True) & " FROM UCE_CallDialRateZoneAssoc")
+                    .AddRawSQLText("SELECT " & m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.GUID, True) & " FROM UCE_CallDialRateZoneAssoc")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallDialRateZoneAssoc() As UCE_CallDialRateZoneAssoc
+            Public ReadOnly Property SchCallDialRateZoneAssoc() As Common.Schema.UCE_CallDialRateZoneAssoc
                 Get
                     Return m_schCallDialRateZoneAssoc
                 End Get
@@ -2046,23 +2046,23 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypes As New UCE_CallTypes
+            Private m_schCallTypes As New Common.Schema.UCE_CallTypes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_CallTypes")
-                    .AddRawSQLText("(" & m_schCallTypes.Fn(UCE_CallTypes.Fields.CallType, False) & ",")
-                    .AddRawSQLText(m_schCallTypes.Fn(UCE_CallTypes.Fields.Pricing, False) & ")")
+                    .AddRawSQLText("(" & m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.CallType, False) & ",")
+                    .AddRawSQLText(m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Pricing, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_CallTypes.Fields.CallType.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypes.Fields.CallType.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(",'FALSE')")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallTypePricing() As UCE_CallTypes
+            Public ReadOnly Property SchCallTypePricing() As Common.Schema.UCE_CallTypes
                 Get
                     Return m_schCallTypes
                 End Get
@@ -2110,22 +2110,22 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schDialCodesGroup As New UCE_DialCodesGroup
+            Private m_schDialCodesGroup As New Common.Schema.UCE_DialCodesGroup
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_DialCodesGroup")
-                    .AddRawSQLText("(" & m_schDialCodesGroup.Fn(UCE_DialCodesGroup.Fields.DialCodesGroup, False) & ")")
+                    .AddRawSQLText("(" & m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.DialCodesGroup, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_DialCodesGroup.Fields.DialCodesGroup.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodesGroup.Fields.DialCodesGroup.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchDialCodesGroup() As UCE_DialCodesGroup
+            Public ReadOnly Property SchDialCodesGroup() As Common.Schema.UCE_DialCodesGroup
                 Get
                     Return m_schDialCodesGroup
                 End Get
@@ -2178,7 +2178,7 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypePricing As New UCE_CallTypePricing
+            Private m_schCallTypePricing As New Common.Schema.UCE_CallTypePricing
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
@@ -2186,42 +2186,42 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_CallTypePricing")
-                    .AddRawSQLText("(" & m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.CallTypesGUID, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.CallPricingGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.FirstPeriod, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.FirstCost, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.OtherPeriod, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.OtherCost, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.GraceTime, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.Adjustment, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.DialCodesGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(UCE_CallTypePricing.Fields.UseZoneBilling, False) & ")")
+                    .AddRawSQLText("(" & m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypesGUID, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.FirstCost, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.OtherCost, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.GraceTime, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Adjustment, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.CallTypesGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.CallTypesGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.CallPricingGroupGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.FirstPeriod.ToString, 0, DbType.Int32)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod.ToString, 0, DbType.Int32)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.FirstCost.ToString, 0.0, DbType.Single)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstCost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.OtherPeriod.ToString, 0, DbType.Int32)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod.ToString, 0, DbType.Int32)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.OtherCost.ToString, 0.0, DbType.Single)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherCost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.GraceTime.ToString, 0, DbType.Byte)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.GraceTime.ToString, 0, DbType.Byte)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.Adjustment.ToString, 0, DbType.Byte)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Adjustment.ToString, 0, DbType.Byte)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString, DBNull.Value, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString, DBNull.Value, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.UseZoneBilling.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling.ToString, False, DbType.Boolean)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallTypePricing() As UCE_CallTypePricing
+            Public ReadOnly Property SchCallTypePricing() As Common.Schema.UCE_CallTypePricing
                 Get
                     Return m_schCallTypePricing
                 End Get
@@ -2374,9 +2374,9 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_RateGroups")
-                    .AddRawSQLText("(" & m_schRateGroups.Fn(UCE_RateGroups.Fields.RateGroup, False) & ")")
+                    .AddRawSQLText("(" & m_schRateGroups.Fn(UCE_RateGroups.Fields.Rate_Group, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_RateGroups.Fields.RateGroup.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(UCE_RateGroups.Fields.Rate_Group.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
@@ -2499,37 +2499,37 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schRates As New UCE_Rates
+            Private m_schRates As New Common.Schema.UCE_Rates
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_Rates")
-                    .AddRawSQLText("(" & m_schRates.Fn(UCE_Rates.Fields.RateGroupsGUID, False) & ",")
-                    .AddRawSQLText(m_schRates.Fn(UCE_Rates.Fields.RateTypesGUID, False) & ",")
-                    .AddRawSQLText(m_schRates.Fn(UCE_Rates.Fields.FirstPeriod, False) & ",")
-                    .AddRawSQLText(m_schRates.Fn(UCE_Rates.Fields.FirstCost, False) & ",")
-                    .AddRawSQLText(m_schRates.Fn(UCE_Rates.Fields.OtherPeriod, False) & ",")
-                    .AddRawSQLText(m_schRates.Fn(UCE_Rates.Fields.OtherCost, False) & ")")
+                    .AddRawSQLText("(" & m_schRates.Fn(Common.Schema.UCE_Rates.Fields.RateGroupsGUID, False) & ",")
+                    .AddRawSQLText(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.RateTypesGUID, False) & ",")
+                    .AddRawSQLText(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.First_Period, False) & ",")
+                    .AddRawSQLText(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.First_Cost, False) & ",")
+                    .AddRawSQLText(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.Other_Period, False) & ",")
+                    .AddRawSQLText(m_schRates.Fn(Common.Schema.UCE_Rates.Fields.Other_Cost, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_Rates.Fields.RateGroupsGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.RateGroupsGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_Rates.Fields.RateTypesGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.RateTypesGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_Rates.Fields.FirstPeriod.ToString, 0, DbType.Int32)
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.First_Period.ToString, 0, DbType.Int32)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_Rates.Fields.FirstCost.ToString, 0.0, DbType.Single)
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.First_Cost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_Rates.Fields.OtherPeriod.ToString, 0, DbType.Int32)
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.Other_Period.ToString, 0, DbType.Int32)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_Rates.Fields.OtherCost.ToString, 0.0, DbType.Single)
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.Other_Cost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchRates() As UCE_Rates
+            Public ReadOnly Property SchRates() As Common.Schema.UCE_Rates
                 Get
                     Return m_schRates
                 End Get
@@ -2633,9 +2633,9 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_ZoneGroups")
-                    .AddRawSQLText("(" & m_schZoneGroups.Fn(UCE_ZoneGroups.Fields.ZoneGroups, False) & ")")
+                    .AddRawSQLText("(" & m_schZoneGroups.Fn(UCE_ZoneGroups.Fields.Zone_Group, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_ZoneGroups.Fields.ZoneGroups.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(UCE_ZoneGroups.Fields.Zone_Group.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
@@ -2692,52 +2692,52 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schZoneTimes As New UCE_ZoneTimes
+            Private m_schZoneTimes As New Common.Schema.UCE_ZoneTimes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_ZoneTimes")
-                    .AddRawSQLText("(" & m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.ZoneGroupsGUID, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.RateTypesGUID, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.StartTime, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.EndTime, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Monday, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Tuesday, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Wednesday, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Thursday, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Friday, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Saturday, False) & ",")
-                    .AddRawSQLText(m_schZoneTimes.Fn(UCE_ZoneTimes.Fields.Sunday, False) & ")")
+                    .AddRawSQLText("(" & m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.ZoneGroupsGUID, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.RateTypesGUID, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Start_Time, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.End_Time, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Monday, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Tuesday, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Wednesday, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Thursday, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Friday, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Saturday, False) & ",")
+                    .AddRawSQLText(m_schZoneTimes.Fn(Common.Schema.UCE_ZoneTimes.Fields.Sunday, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.ZoneGroupsGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.ZoneGroupsGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.RateTypesGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.RateTypesGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.StartTime.ToString, "12:00:00 AM", DbType.DateTime)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Start_Time.ToString, "12:00:00 AM", DbType.DateTime)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.EndTime.ToString, "11:59:59 PM", DbType.DateTime)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.End_Time.ToString, "11:59:59 PM", DbType.DateTime)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Monday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Monday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Tuesday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Tuesday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Wednesday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Wednesday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Thursday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Thursday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Friday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Friday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Saturday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Saturday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Sunday.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Sunday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchZoneTimes() As UCE_ZoneTimes
+            Public ReadOnly Property SchZoneTimes() As Common.Schema.UCE_ZoneTimes
                 Get
                     Return m_schZoneTimes
                 End Get
@@ -2873,37 +2873,37 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schDialCodes As New UCE_DialCodes
+            Private m_schDialCodes As New Common.Schema.UCE_DialCodes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_DialCodes")
-                    .AddRawSQLText("(" & m_schDialCodes.Fn(UCE_DialCodes.Fields.DialCodesGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schDialCodes.Fn(UCE_DialCodes.Fields.Code, False) & ",")
-                    .AddRawSQLText(m_schDialCodes.Fn(UCE_DialCodes.Fields.Country, False) & ",")
-                    .AddRawSQLText(m_schDialCodes.Fn(UCE_DialCodes.Fields.State, False) & ",")
-                    .AddRawSQLText(m_schDialCodes.Fn(UCE_DialCodes.Fields.Abbv, False) & ",")
-                    .AddRawSQLText(m_schDialCodes.Fn(UCE_DialCodes.Fields.City, False) & ")")
+                    .AddRawSQLText("(" & m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.DialCodesGroupGUID, False) & ",")
+                    .AddRawSQLText(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.Code, False) & ",")
+                    .AddRawSQLText(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.Country, False) & ",")
+                    .AddRawSQLText(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.State, False) & ",")
+                    .AddRawSQLText(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.Abbv, False) & ",")
+                    .AddRawSQLText(m_schDialCodes.Fn(Common.Schema.UCE_DialCodes.Fields.City, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_DialCodes.Fields.DialCodesGroupGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.DialCodesGroupGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_DialCodes.Fields.Code.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.Code.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_DialCodes.Fields.Country.ToString, DBNull.Value, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.Country.ToString, DBNull.Value, DbType.String)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_DialCodes.Fields.State.ToString, DBNull.Value, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.State.ToString, DBNull.Value, DbType.String)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_DialCodes.Fields.Abbv.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.Abbv.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_DialCodes.Fields.City.ToString, DBNull.Value, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.City.ToString, DBNull.Value, DbType.String)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchDialCodes() As UCE_DialCodes
+            Public ReadOnly Property SchDialCodes() As Common.Schema.UCE_DialCodes
                 Get
                     Return m_schDialCodes
                 End Get
@@ -2996,34 +2996,34 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallDialRateZoneAssoc As New UCE_CallDialRateZoneAssoc
+            Private m_schCallDialRateZoneAssoc As New Common.Schema.UCE_CallDialRateZoneAssoc
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_CallDialRateZoneAssoc")
-                    .AddRawSQLText("(" & m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID, False) & ",")
-                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID, False) & ",")
-                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID, False) & ")")
+                    .AddRawSQLText("(" & m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID, False) & ",")
+                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID, False) & ",")
+                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID, False) & ",")
+                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID, False) & ",")
+                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString, DBNull.Value, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString, DBNull.Value, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID.ToString, DBNull.Value, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID.ToString, DBNull.Value, DbType.Guid)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallDialRateZoneAssoc() As UCE_CallDialRateZoneAssoc
+            Public ReadOnly Property SchCallDialRateZoneAssoc() As Common.Schema.UCE_CallDialRateZoneAssoc
                 Get
                     Return m_schCallDialRateZoneAssoc
                 End Get
@@ -3128,36 +3128,36 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallTypePricing As New UCE_CallTypePricing
+            Private m_schCallTypePricing As New Common.Schema.UCE_CallTypePricing
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("UPDATE UCE_CallTypePricing SET ")
-                    .AddRawSQLText(UCE_CallTypePricing.Fields.FirstPeriod.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.FirstPeriod.ToString, 0, DbType.Int32)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.FirstCost.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.FirstCost.ToString, 0.0, DbType.Single)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.OtherPeriod.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.OtherPeriod.ToString, 0, DbType.Int32)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.OtherCost.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.OtherCost.ToString, 0.0, DbType.Single)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.GraceTime.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.GraceTime.ToString, 0, DbType.Byte)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.Adjustment.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.Adjustment.ToString, 0, DbType.Byte)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString, DBNull.Value, DbType.Guid)
-                    .AddRawSQLText("," & UCE_CallTypePricing.Fields.UseZoneBilling.ToString & "=")
-                    .AddSQLParameter(UCE_CallTypePricing.Fields.UseZoneBilling.ToString, False, DbType.Boolean)
+                    .AddRawSQLText(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod.ToString, 0, DbType.Int32)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.FirstCost.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstCost.ToString, 0.0, DbType.Single)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod.ToString, 0, DbType.Int32)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.OtherCost.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherCost.ToString, 0.0, DbType.Single)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.GraceTime.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.GraceTime.ToString, 0, DbType.Byte)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.Adjustment.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Adjustment.ToString, 0, DbType.Byte)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString, DBNull.Value, DbType.Guid)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling.ToString, False, DbType.Boolean)
                     .AddRawSQLText(" WHERE ")
                     .AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallTypePricing() As UCE_CallTypePricing
+            Public ReadOnly Property SchCallTypePricing() As Common.Schema.UCE_CallTypePricing
                 Get
                     Return m_schCallTypePricing
                 End Get
@@ -3289,28 +3289,28 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schRates As New UCE_Rates
+            Private m_schRates As New Common.Schema.UCE_Rates
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("UPDATE UCE_Rates SET ")
-                    .AddRawSQLText(UCE_Rates.Fields.FirstPeriod.ToString & "=")
-                    .AddSQLParameter(UCE_Rates.Fields.FirstPeriod.ToString, 0, DbType.Int32)
-                    .AddRawSQLText("," & UCE_Rates.Fields.FirstCost.ToString & "=")
-                    .AddSQLParameter(UCE_Rates.Fields.FirstCost.ToString, 0.0, DbType.Single)
-                    .AddRawSQLText("," & UCE_Rates.Fields.OtherPeriod.ToString & "=")
-                    .AddSQLParameter(UCE_Rates.Fields.OtherPeriod.ToString, 0, DbType.Int32)
-                    .AddRawSQLText("," & UCE_Rates.Fields.OtherCost.ToString & "=")
-                    .AddSQLParameter(UCE_Rates.Fields.OtherCost.ToString, 0.0, DbType.Single)
+                    .AddRawSQLText(Common.Schema.UCE_Rates.Fields.First_Period.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.First_Period.ToString, 0, DbType.Int32)
+                    .AddRawSQLText("," & Common.Schema.UCE_Rates.Fields.First_Cost.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.First_Cost.ToString, 0.0, DbType.Single)
+                    .AddRawSQLText("," & Common.Schema.UCE_Rates.Fields.Other_Period.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.Other_Period.ToString, 0, DbType.Int32)
+                    .AddRawSQLText("," & Common.Schema.UCE_Rates.Fields.Other_Cost.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_Rates.Fields.Other_Cost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(" WHERE ")
                     .AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchRates() As UCE_Rates
+            Public ReadOnly Property SchRates() As Common.Schema.UCE_Rates
                 Get
                     Return m_schRates
                 End Get
@@ -3399,38 +3399,38 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schZoneTimes As New UCE_ZoneTimes
+            Private m_schZoneTimes As New Common.Schema.UCE_ZoneTimes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("UPDATE UCE_ZoneTimes SET ")
-                    .AddRawSQLText(UCE_ZoneTimes.Fields.StartTime.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.StartTime.ToString, "12:00:00 AM", DbType.DateTime)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.EndTime.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.EndTime.ToString, "11:59:59 PM", DbType.DateTime)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Monday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Monday.ToString, False, DbType.Boolean)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Tuesday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Tuesday.ToString, False, DbType.Boolean)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Wednesday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Wednesday.ToString, False, DbType.Boolean)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Thursday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Thursday.ToString, False, DbType.Boolean)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Friday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Friday.ToString, False, DbType.Boolean)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Saturday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Saturday.ToString, False, DbType.Boolean)
-                    .AddRawSQLText("," & UCE_ZoneTimes.Fields.Sunday.ToString & "=")
-                    .AddSQLParameter(UCE_ZoneTimes.Fields.Sunday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText(Common.Schema.UCE_ZoneTimes.Fields.Start_Time.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Start_Time.ToString, "12:00:00 AM", DbType.DateTime)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.End_Time.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.End_Time.ToString, "11:59:59 PM", DbType.DateTime)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Monday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Monday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Tuesday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Tuesday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Wednesday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Wednesday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Thursday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Thursday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Friday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Friday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Saturday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Saturday.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_ZoneTimes.Fields.Sunday.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_ZoneTimes.Fields.Sunday.ToString, False, DbType.Boolean)
                     .AddRawSQLText(" WHERE ")
                     .AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchZoneTimes() As UCE_ZoneTimes
+            Public ReadOnly Property SchZoneTimes() As Common.Schema.UCE_ZoneTimes
                 Get
                     Return m_schZoneTimes
                 End Get
@@ -3558,28 +3558,28 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schDialCodes As New UCE_DialCodes
+            Private m_schDialCodes As New Common.Schema.UCE_DialCodes
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("UPDATE UCE_DialCodes SET ")
-                    .AddRawSQLText(UCE_DialCodes.Fields.Country.ToString & "=")
-                    .AddSQLParameter(UCE_DialCodes.Fields.Country.ToString, DBNull.Value, DbType.String)
-                    .AddRawSQLText("," & UCE_DialCodes.Fields.State.ToString & "=")
-                    .AddSQLParameter(UCE_DialCodes.Fields.State.ToString, DBNull.Value, DbType.String)
-                    .AddRawSQLText("," & UCE_DialCodes.Fields.Abbv.ToString & "=")
-                    .AddSQLParameter(UCE_DialCodes.Fields.Abbv.ToString, String.Empty, DbType.String)
-                    .AddRawSQLText("," & UCE_DialCodes.Fields.City.ToString & "=")
-                    .AddSQLParameter(UCE_DialCodes.Fields.City.ToString, DBNull.Value, DbType.String)
+                    .AddRawSQLText(Common.Schema.UCE_DialCodes.Fields.Country.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.Country.ToString, DBNull.Value, DbType.String)
+                    .AddRawSQLText("," & Common.Schema.UCE_DialCodes.Fields.State.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.State.ToString, DBNull.Value, DbType.String)
+                    .AddRawSQLText("," & Common.Schema.UCE_DialCodes.Fields.Abbv.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.Abbv.ToString, String.Empty, DbType.String)
+                    .AddRawSQLText("," & Common.Schema.UCE_DialCodes.Fields.City.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_DialCodes.Fields.City.ToString, DBNull.Value, DbType.String)
                     .AddRawSQLText(" WHERE ")
                     .AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchDialCodes() As UCE_DialCodes
+            Public ReadOnly Property SchDialCodes() As Common.Schema.UCE_DialCodes
                 Get
                     Return m_schDialCodes
                 End Get
@@ -3665,24 +3665,24 @@ Public Class UCE_CustomActions
             Implements IDisposable
             Private m_dbCmd As DbCommand
             Private m_daoHelper As DAOHelper
-            Private m_schCallDialRateZoneAssoc As New UCE_CallDialRateZoneAssoc
+            Private m_schCallDialRateZoneAssoc As New Common.Schema.UCE_CallDialRateZoneAssoc
 
             Public Sub New()
                 m_daoHelper = New DAOHelper()
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("UPDATE UCE_CallDialRateZoneAssoc SET ")
-                    .AddRawSQLText(UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString & "=")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString, DBNull.Value, DbType.Guid)
-                    .AddRawSQLText("," & UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID.ToString & "=")
-                    .AddSQLParameter(UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID.ToString, DBNull.Value, DbType.Guid)
+                    .AddRawSQLText(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString, DBNull.Value, DbType.Guid)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID.ToString, DBNull.Value, DbType.Guid)
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(UCE_CallDialRateZoneAssoc.Fields.GUID.ToString, "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.GUID.ToString, "=", Guid.Empty, DbType.Guid)
                     m_dbCmd = .BuildDbCommand()
                 End With
             End Sub
 
-            Public ReadOnly Property SchCallDialRateZoneAssoc() As UCE_CallDialRateZoneAssoc
+            Public ReadOnly Property SchCallDialRateZoneAssoc() As Common.Schema.UCE_CallDialRateZoneAssoc
                 Get
                     Return m_schCallDialRateZoneAssoc
                 End Get

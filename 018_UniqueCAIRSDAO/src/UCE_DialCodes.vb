@@ -98,7 +98,7 @@ Public Class UCE_ZoneGroup : Inherits DAOBase
     Private Shared Function GetSettings() As DAOBaseHelper
         Dim rVal As New DAOBaseHelper(New Common.Actions.UCE_ZoneGroup, "Zone Group")
         rVal.SourceSchema = New UCE_ZoneGroups
-        rVal.PrimarySortField = UCE_ZoneGroups.Fields.Name.ToString
+        rVal.PrimarySortField = UCE_ZoneGroups.Fields.Zone_Group.ToString
         rVal.Displays.InsertUpdate = "UCE_ZoneGroup.InsertUpdate"
         rVal.Displays.List = "UCE_ZoneGroup.List"
         Return rVal
@@ -113,11 +113,11 @@ Public Class UCE_ZoneTimes : Inherits DAOBase
     Private Shared Function GetSettings() As DAOBaseHelper
         Dim rVal As New DAOBaseHelper(New Common.Actions.UCE_ZoneTimes, "Zone Times")
         rVal.SourceSchema = New Common.Schema.UCE_ZoneTimes
-        rVal.PrimarySortField = Common.Schema.UCE_ZoneTimes.Fields.Time.ToString
+        rVal.PrimarySortField = Common.Schema.UCE_ZoneTimes.Fields.Start_Time.ToString
         rVal.Displays.InsertUpdate = "UCE_ZoneTimes.InsertUpdate"
         rVal.Displays.List = "UCE_ZoneTimes.List"
         ' Zone times sort by time and are scoped to their zone group through ZoneGroupGUID.
-        rVal.ParentGuidFieldName = Common.Schema.UCE_ZoneTimes.Fields.ZoneGroupGUID.ToString
+        rVal.ParentGuidFieldName = Common.Schema.UCE_ZoneTimes.Fields.ZoneGroupsGUID.ToString
         Return rVal
     End Function
 

@@ -54,7 +54,7 @@ Public Class UCE_DigitsToAdd
     Private Sub Do_SwitchName(ByVal p_modelState As Utilities.ModelState)
         Dim l_SwitchGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable("SwitchGUID"))
         Dim l_SwitchName As Object
-        Dim l_DAO = New Unique.CoreBase.Database.Data.DAOHelper
+        Dim l_DAO = New DAOHelper
         ' The command is disposed as soon as the scalar has been read.
         Using l_cmd = GetSwitchNameCommand(l_DAO, l_SwitchGUID)
             l_SwitchName = l_DAO.DB.ExecuteScalar(l_cmd)
@@ -69,12 +69,12 @@ Public Class UCE_DigitsToAdd
         Dim l_switchFn = New Unique.CAIRS.Common.Schema.Switch
         Dim l_cmdBuilder = New DAOHelper.DAOCommandBuilder(dao)
         With l_cmdBuilder
-            Dim l_sql As String = "SELECT " & l_switchFn.Fn(Switch.Fields.SwitchName, True) & " FROM " & Switch.TblName
+            Dim l_sql As String = "SELECT " & l_switchFn.Fn(Common.Schema.Switch.Fields.Switch_Name, True) & " FROM " & Common.Schema.Switch.TblName
 
             .AddRawSQLText(l_sql)
             .AddRawSQLText(" WHERE ")
             ' The GUID goes in as a value typed DbType.Guid, kept apart from the raw SQL text.
-            .AddSQLExpression(l_switchFn.Fn(Switch.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
+            .AddSQLExpression(l_switchFn.Fn(Common.Schema.Switch.Fields.GUID, False), "=", switchGUID, DbType.Guid)
         End With
 
         Return l_cmdBuilder.BuildDbCommand(True)

@@ -25,8 +25,8 @@ Public Class UCE_DigitsToAddDetails
     Private Shared Function GetSettings() As DAOBaseHelper
         Dim l_sbHelper = New DAOBaseHelper(New Common.Actions.UCE_DigitsToAddDetails, "Digits to Add Details") With {
                 .SourceSchema = New Common.Schema.UCE_DigitsToAddDetails,
-                .PrimarySortField = Common.Schema.UCE_DigitsToAddDetails.Fields.ConnectionSet.ToString,
-                .ParentGuidFieldName = Common.Schema.UCE_DigitsToAddDetails.Fields.UCE_DigitsToAddGUID.ToString
+                .PrimarySortField = Common.Schema.UCE_DigitsToAddDetails.Fields.Starting_With.ToString,
+                .ParentGuidFieldName = Common.Schema.UCE_DigitsToAddDetails.Fields.DigitsToAddGUID.ToString
         }
 
         l_sbHelper.Displays.InsertUpdate = "UCE_DigitsToAddDetails.InsertUpdate"

@@ -30,7 +30,7 @@ Public Class UCE_RateGroup
        Private Shared Function GetSettings() As DAOBaseHelper
            Dim p As DAOBaseHelper = New DAOBaseHelper(New Common.Actions.UCE_RateGroup, "Rate Group")
            p.SourceSchema = New Common.Schema.UCE_RateGroups
-           p.PrimarySortField = Common.Schema.UCE_RateGroups.Fields.Name.ToString
+           p.PrimarySortField = Common.Schema.UCE_RateGroups.Fields.Rate_Group.ToString
            p.Displays.InsertUpdate = "UCE_RateGroup.InsertUpdate"
            p.Displays.List = "UCE_RateGroup.List"
            Return p

@@ -67,7 +67,7 @@ Public Class UFSummaryProject
         Dim bolFirstTime As Boolean = False
         '---Get the site control reference field, this constant holds the fieldname based on the internal field (not the external one)
         Dim usa As New Common.Schema.UFSummaryProjectSiteAssoc
-        Dim fieldSiteGUID As String = usa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.FKSiteGUID)
+        Dim fieldSiteGUID As String = usa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.SiteGUID)
 
         dcb.AddRawSQLText("SELECT ")
         dcb.AddRawSQLText(" SUM(" & chargeField & ") as " & strTC_Sum)
@@ -151,9 +151,9 @@ Public Class UFSummaryProject
     ''' so the caller only calls this when rows exist.
     ''' </summary>
     Private Function SiteSearchGroup(ByVal dtSiteAssoc As DataTable) As Unique.Utilities.Search.Group
-        Dim searchGroup2 As New Unique.Utilities.Search.Group(Search.SearchOperator.OrItems)
+        Dim searchGroup2 As New Unique.Utilities.Search.Group(Search.SearchOperator.[OR])
         Dim usa As New Common.Schema.UFSummaryProjectSiteAssoc
-        Dim fieldSiteGUID As String = usa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.FKSiteGUID)
+        Dim fieldSiteGUID As String = usa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.SiteGUID)
         Dim ufs As New UFFinancialSummary
         Dim fieldProjectGUID As String = ufs.Fn(UFFinancialSummary.Fields.FKProjectGUID)
 
@@ -190,7 +190,7 @@ Public Class UFSummaryProjectSiteAssoc
         Dim parentGUID As Guid
         parentGUID = GuidHelper.ObjectToGuid(p_modelState.HashTable("ProjectGUID"))
         Dim ufssa As New Common.Schema.UFSummaryProjectSiteAssoc
-        Dim fieldPGUID As String = ufssa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.FKProjectGUID)
+        Dim fieldPGUID As String = ufssa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.UFSummaryProjectGUID)
         Dim searchPGUID As New Unique.Utilities.Search.Item(fieldPGUID, "=", parentGUID, DbType.Guid)
 
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(ufssa.TableName, searchPGUID)

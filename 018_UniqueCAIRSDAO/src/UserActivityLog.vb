@@ -127,7 +127,7 @@ Public Class UserActivityLog
         dao.AddRawSQLText(" SET ")
         dao.AddSQLExpression(userLogModelState.Fn(Schema.UserActivityLogModelState.Fields.ModelState), "=", rawText, DbType.Binary)
         dao.AddRawSQLText(",")
-        dao.AddSQLExpression(userLogModelState.Fn(Schema.UserActivityLogModelState.Fields.ModelState_Size), "=", num, DbType.Int32)
+        dao.AddSQLExpression(userLogModelState.Fn(Schema.UserActivityLogModelState.Fields.ModelStateSize), "=", num, DbType.Int32)
         dao.AddRawSQLText(" WHERE ")
         dao.AddSQLExpression(userLogModelState.Fn(Schema.UserActivityLogModelState.Fields.RelatedRecord_GUID), "=", relatedRecordGUID, DbType.Guid)
         Dim sqlCom As Data.Common.DbCommand = dao.BuildDbCommand(True)
@@ -246,7 +246,7 @@ Public Class UserActivityLog
         End If
 
         'get related record guid related to a log entry
-        Dim relatedGUID_dataset As DataSet = sh.BuildDisplayDataByUserPrivileges("UserActivityLogRelatedGuid.InsertUpdate", m_UserPrivs, relatedDataGuid, Schema.UserActivityLogRelatedGUID.Fields.Log_GUID.ToString(), Nothing, Nothing, Nothing)
+        Dim relatedGUID_dataset As DataSet = sh.BuildDisplayDataByUserPrivileges("UserActivityLogRelatedGuid.InsertUpdate", m_UserPrivs, relatedDataGuid, Schema.UserActivityLogRelatedGUID.Fields.LogGUID.ToString(), Nothing, Nothing, Nothing)
         Dim relatedGUID As Guid() = DoSelect_GetRelatedGuid(relatedGUID_dataset)
         p_modelState.HashTable.Add("RelatedGUID", relatedGUID)
 
@@ -359,7 +359,7 @@ Public Class UserActivityLog
                 If p_dataset.Tables(0).Rows.Count > 0 Then
                     ReDim relatedGuid(p_dataset.Tables(0).Rows.Count)
                     For k As Integer = 0 To p_dataset.Tables(0).Rows.Count - 1
-                        relatedGuid(k) = p_dataset.Tables(0).Rows(k)(Schema.UserActivityLogRelatedGUID.Fields.RelatedRecord_GUID.ToString())
+                        relatedGuid(k) = p_dataset.Tables(0).Rows(k)(Schema.UserActivityLogRelatedGUID.Fields.RelatedGUID.ToString())
                     Next
                 End If
             End If
@@ -456,7 +456,7 @@ Public Class UserActivityLog
                 newLogTable.Rows.Add(row1)
                 ' Child rows are gathered by the entry's GUID, so each archive file holds the
                 ' entry together with its related GUIDs and its snapshot.
-                FillCloneTable(logRelatedGUIDDS.Tables(0), newLogRelGuid, row(LogTable.Fn(Schema.UserActivityLog.Fields.GUID)), logRelatedGuid.Fn(Schema.UserActivityLogRelatedGUID.Fields.Log_GUID))
+                FillCloneTable(logRelatedGUIDDS.Tables(0), newLogRelGuid, row(LogTable.Fn(Schema.UserActivityLog.Fields.GUID)), logRelatedGuid.Fn(Schema.UserActivityLogRelatedGUID.Fields.LogGUID))
                 FillCloneTable(logModeStateDS.Tables(0), newLogModState, row(LogTable.Fn(Schema.UserActivityLog.Fields.GUID)), logModeState.Fn(Schema.UserActivityLogModelState.Fields.RelatedRecord_GUID))
             End If
         Next
@@ -644,7 +644,7 @@ Public Class UserActivityLog
         Dim dbConn As Data.Common.DbConnection = dh.DB.CreateConnection
         Dim sqlText As New DAOHelper.DAOCommandBuilder(dh)
         Dim modStateSch As New Schema.UserActivityLogModelState()
-        sqlText.AddRawSQLText("SELECT SUM(" & modStateSch.Fn(Schema.UserActivityLogModelState.Fields.ModelState_Size) & ")")
+        sqlText.AddRawSQLText("SELECT SUM(" & modStateSch.Fn(Schema.UserActivityLogModelState.Fields.ModelStateSize) & ")")
         sqlText.AddRawSQLText(" AS TotalModelStateSize ")
         sqlText.AddRawSQLText(" FROM ")
         sqlText.AddRawSQLText(modStateSch.TableName())

@@ -55,7 +55,7 @@ Public Class UserActivityLogConversionTask
         Dim colUserActivityLogConversionGUID As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.User_ActivityLog_Conversion_Task_ID)).Ordinal
         Dim colStart_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Start_Date)).Ordinal
         Dim colEnd_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.End_Date)).Ordinal
-        Dim colRecords_Per_Iteration As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Records_Per_Iteration)).Ordinal
+        Dim colRecords_Per_Iteration As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Records_To_Process_Per_Iteration)).Ordinal
         Dim colTask_Name As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Task_Name)).Ordinal
         Dim colIs_Recurring_Task As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Is_Recurring_Task)).Ordinal
 
@@ -121,7 +121,7 @@ Public Class UserActivityLogConversionTask
         Dim serializer As Serialize = New Serialize()
 
 
-        Dim deleteSearchGroup As Utilities.Search.Group = New Utilities.Search.Group(Utilities.Search.SearchOperator.OrElse)
+        Dim deleteSearchGroup As Utilities.Search.Group = New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
 
         Try
             Try
@@ -179,7 +179,7 @@ Public Class UserActivityLogConversionTask
                 ' The message includes the stack trace. It is cut to the column's maximum
                 ' length when saved.
                 statusMessage = "Task aborted with error: " & ex.Message & vbCrLf & ex.StackTrace
-                lastStatus = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.Abort
+                lastStatus = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.Aborted
                 ' Rethrown after the status is set, so the Finally block still saves the
                 ' detail row before the exception leaves this method.
                 Throw ex
@@ -231,7 +231,7 @@ Public Class UserActivityLogConversionTask
         With qryObj
             Dim fldUserActivityLogModelState_LogID As New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_Activity_Log_ID), schUserActivityLogModelState.TableName)
             .FirstTable = New QueryConstructor.TableWrapper(schUserActivityLogModelState.TableName)
-            .JoinList.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.Inner, New QueryConstructor.TableWrapper(schUserActivityLog.TableName), fldUserActivityLogModelState_LogID, New QueryConstructor.FieldWrapper(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.User_and_Contact_Activity_Log_ID), schUserActivityLog.TableName)))
+            .JoinList.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.INNER_JOIN, New QueryConstructor.TableWrapper(schUserActivityLog.TableName), fldUserActivityLogModelState_LogID, New QueryConstructor.FieldWrapper(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.User_and_Contact_Activity_Log_ID), schUserActivityLog.TableName)))
 
             Dim searchGrp As New Utilities.Search.Group()
             searchGrp.Items.Add(New Utilities.Search.Item(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.Activity_Date), ">=", p_StartDate, DbType.Date))
@@ -284,11 +284,11 @@ Public Class UserActivityLogConversionTask
 
         With drDetail
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.User_ActivityLog_Conversion_Task_Detail_ID)) = Guid.NewGuid
-            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.User_ActivityLog_Conversion_Task_ID)) = p_UserActivityLogConversionTaskGUID
-            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Last_Status)) = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.In_Progress
+            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.UserActivityLogConversionTaskGUID)) = p_UserActivityLogConversionTaskGUID
+            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Last_Status)) = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.InProgress
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Status_Message)) = DBNull.Value
-            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Start_Date)) = p_startDate
-            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.End_Date)) = DBNull.Value
+            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Process_Start_Date)) = p_startDate
+            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Process_End_Date)) = DBNull.Value
             ' Records_Processed stays 0 until the run finishes.
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Records_Processed)) = 0
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Records_Pending)) = p_Records_Pending
@@ -318,7 +318,7 @@ Public Class UserActivityLogConversionTask
 
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Last_Status)) = p_LastStatus
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Status_Message)) = StringManip.StringToDbObject(p_StatusMessage)
-            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.End_Date)) = DateTime.Now
+            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Process_End_Date)) = DateTime.Now
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Records_Processed)) = p_RecordsProcessed
 
         End With

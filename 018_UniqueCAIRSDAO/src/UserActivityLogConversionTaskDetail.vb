@@ -40,8 +40,8 @@ Public Class UserActivityLogConversionTaskDetail
         ' Otherwise the cast or Tables(0) throws.
         Dim dt As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(0)
         ' Start and end dates are shown as dates only.
-        Common.Display.Properties.ColumnDataFormat(dt.Columns(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Start_Date))) = New Nullable(Of CoreBase.Binding.ADONet.Properties.DataFormat)(CoreBase.Binding.ADONet.Properties.DataFormat.Date)
-        Common.Display.Properties.ColumnDataFormat(dt.Columns(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.End_Date))) = New Nullable(Of CoreBase.Binding.ADONet.Properties.DataFormat)(CoreBase.Binding.ADONet.Properties.DataFormat.Date)
+        Common.Display.Properties.ColumnDataFormat(dt.Columns(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Process_Start_Date))) = New Nullable(Of CoreBase.Binding.ADONet.Properties.DataFormat)(CoreBase.Binding.ADONet.Properties.DataFormat.DateOnly)
+        Common.Display.Properties.ColumnDataFormat(dt.Columns(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Process_End_Date))) = New Nullable(Of CoreBase.Binding.ADONet.Properties.DataFormat)(CoreBase.Binding.ADONet.Properties.DataFormat.DateOnly)
     End Sub
 
 #End Region

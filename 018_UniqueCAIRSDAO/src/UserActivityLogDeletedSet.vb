@@ -13,7 +13,7 @@ Public Class UserActivityLogDeletedSet
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As DAOBaseHelper = New DAOBaseHelper(New Common.Actions.UserActivityLogDeletedSet(), "UserActivityLogDeletedSet")
         ' Newest deleted sets are listed first.
-        helper.PrimarySortField = UserActivityLogDeletedSetList.Fields.User_Activity_Log_Deleted_Set_Date.ToString() & " DESC"
+        helper.PrimarySortField = UserActivityLogDeletedSetList.Fields.Activity_Date.ToString() & " DESC"
         helper.SourceSchema = New UserActivityLogDeletedSetList
         helper.Displays.List = "UserActivityLogDeletedSet.List"
         Return helper

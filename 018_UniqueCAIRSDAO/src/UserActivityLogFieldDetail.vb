@@ -22,7 +22,7 @@ Public Class UserActivityLogFieldDetail
     Private Shared Function Settings() As DAOBaseHelper
         Dim settingsTmp As New DAOBaseHelper(New Common.Actions.UserActivityLogFieldDetail, "Activity Log Field Detail")
         ' Sorted by Time descending so the latest entries come first.
-        settingsTmp.PrimarySortField = Common.Schema.View.UserActivityLogFieldDetailList.Fields.Time.ToString & " DESC"
+        settingsTmp.PrimarySortField = Common.Schema.View.UserActivityLogFieldDetailList.Fields.Activity_Date.ToString & " DESC"
         settingsTmp.Actions.ListKey = "UserActivityLogFieldDetail.LIST"
         settingsTmp.Displays.List = "UserActivityLogFieldDetail.List"
         Return settingsTmp
@@ -35,7 +35,7 @@ Public Class UserActivityLogFieldDetail
             Dim resultSet As DataSet = p_modelState.HashTable("DataSet")
             If resultSet IsNot Nothing Then
                 If resultSet.Tables.Count > 0 Then
-                    Common.Display.Properties.ColumnDataFormat(resultSet.Tables(0).Columns(Common.Schema.View.UserActivityLogFieldDetailList.Fields.Time.ToString)) = Binding.ADONet.Properties.DataFormat.Date
+                    Common.Display.Properties.ColumnDataFormat(resultSet.Tables(0).Columns(Common.Schema.View.UserActivityLogFieldDetailList.Fields.Activity_Date.ToString)) = Binding.ADONet.Properties.DataFormat.DateOnly
                 End If
             End If
         End If

@@ -33,25 +33,25 @@ Public Class UserCertificate
 		Dim userGuid As Guid = GetDeletedUserGuidFromModel(p_ModelState)
 		Dim userName As String = GetUserName(userGuid, p_ModelState)
 
-		Using cnMgr As DAOCore.IConnectionManager = DAOCore.DAOFactory.CreateGeneralConnectionManager(DAOCore.ConnectionInitializationBehavior.BeginTransaction, Nothing)
+		Using cnMgr As CoreBase.Root.DAOCore.IConnectionManager = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralConnectionManager(DAOCore.ConnectionInitializationBehavior.BeginTransaction, Nothing)
 			' Site links, organization links and settings rows go before the certificate row
 			' they point to.
-			Using cmd As New DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserSiteAssociation.DTOBasic)(cnMgr, Nothing)
+			Using cmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserSiteAssociation.DTOBasic)(cnMgr, Nothing)
 				cmd.SearchGuidFieldName = "UserGUID"
 				cmd.Delete(userGuid)
 			End Using
 
-			Using cmd As New DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserOrgAssociation.DTOBasic)(cnMgr, Nothing)
+			Using cmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserOrgAssociation.DTOBasic)(cnMgr, Nothing)
 				cmd.SearchGuidFieldName = "UserGUID"
 				cmd.Delete(userGuid)
 			End Using
 
-			Using cmd As New DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserSettings.DTOBasic)(cnMgr, Nothing)
+			Using cmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserSettings.DTOBasic)(cnMgr, Nothing)
 				cmd.SearchGuidFieldName = "UserGUID"
 				cmd.Delete(userGuid)
 			End Using
 
-			Using cmd As New DAOCore.DAODataCommand.StandardDeleteSingle(Of DTO.Table.UserCertificate.DTOBasic)(cnMgr, Nothing)
+			Using cmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardDeleteSingle(Of DTO.Table.UserCertificate.DTOBasic)(cnMgr, Nothing)
 				cmd.Delete(userGuid)
 			End Using
 
@@ -100,7 +100,7 @@ Public Class UserCertificate
 			returnValue = StringManip.ObjectToString(userDataSet.Tables(0).Rows(0).Item(Common.Schema.UserCertificate.Fields.UserName.ToString, DataRowVersion.Original))
 			Return returnValue
 		Else
-			Using cmd As New DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.UserCertificate.DTOBasic)
+			Using cmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.UserCertificate.DTOBasic)
 				Dim user As DTO.Table.UserCertificate.DTOBasic = cmd.TryLoadDataByGuid(userGuid)
 				If user IsNot Nothing Then
 					Return user.UserName

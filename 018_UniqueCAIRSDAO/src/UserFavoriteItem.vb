@@ -10,8 +10,8 @@ Public Class UserFavoriteItem
 		' Items hang off a favorites record through UserSettingsFavoritesGUID and are sorted
 		' by Position.
 		Dim item As New DAOBaseHelper(New Common.Actions.UserFavoriteItem, "User Favorite Setting Item")
-		item.ParentGuidFieldName = Common.Schema.UserSettingsFavoritesItem.Fields.UserSettingsFavoritesGUID.ToString
-		item.PrimarySortField = Common.Schema.UserSettingsFavoritesItem.Fields.Position.ToString
+		item.ParentGuidFieldName = Common.Schema.UserSettingsFavoritesItem.Fields.UserGUID.ToString
+		item.PrimarySortField = Common.Schema.UserSettingsFavoritesItem.Fields.Top_Position.ToString
 
 		item.SourceSchema = New Common.Schema.UserSettingsFavoritesItem
 		item.UpdateActionAllowsAllChanges = True

@@ -30,7 +30,7 @@ Public Class UserRelatedRecordLogDetail
         Dim settingsTmp As New DAOBaseHelper("Record Activity Log Details", DAOBase.DAOBaseHelper.Options.None)
         settingsTmp.Actions.ListKey = "UserRelatedRecordLogDetail.LIST"
         ' Sorted ascending on _Guid_Time.
-        settingsTmp.PrimarySortField = Common.Schema.View.UserActivityLogRecordDetailList.Fields._Guid_Time.ToString
+        settingsTmp.PrimarySortField = Common.Schema.View.UserActivityLogRecordDetailList.Fields.Activity_Date.ToString
         settingsTmp.Displays.List = "UserActivityLogRelatedGuidDetail.List"
         Return settingsTmp
     End Function

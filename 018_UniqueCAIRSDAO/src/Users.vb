@@ -27,7 +27,7 @@ Public Class Users
     ''' </summary>
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim settingsHelper As DAOBaseHelper = New DAOBaseHelper(New Actions.Users, "Users")
-        settingsHelper.PrimarySortField = Schema.User.Fields.UserName.ToString
+        settingsHelper.PrimarySortField = Schema.User.Fields.User_Name.ToString
         settingsHelper.SourceSchema = New Schema.User
 
         settingsHelper.Actions.Site.AssociationSchema = New DTO.Table.UserSiteAssociation.SchemaName
@@ -123,10 +123,10 @@ Public Class Users
         If ADOMod.IsDatasetWithRows(ds) Then
             ' The Original row version is read, so the name still matches the stored user even
             ' if the caller edited it in the dataset.
-            userName = StringManip.ObjectToString(ds.Tables(0).Rows(0).Item(Schema.User.Fields.UserName.ToString, DataRowVersion.Original))
+            userName = StringManip.ObjectToString(ds.Tables(0).Rows(0).Item(Schema.User.Fields.User_Name.ToString, DataRowVersion.Original))
         Else
             Using usrMainLoader As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.UserMain.DTOBasic)
-                Dim usr As ICairsWithGuidDTO = usrMainLoader.TryLoadDataByGuid(userGuid)
+                Dim usr As DTO.Table.UserMain.DTOBasic = usrMainLoader.TryLoadDataByGuid(userGuid)
                 If usr IsNot Nothing Then
                     Return DirectCast(usr, DTO.Table.UserMain.DTOBasic).UserName
                 Else
@@ -196,7 +196,7 @@ Public Class Users
 
         ' The first row's Original UserGUID identifies the user, so only one user is deleted
         ' per call even if the dataset holds more rows.
-        userGuid = GuidHelper.ObjectToGuid(ds.Tables(0).Rows(0).Item(Schema.User.Fields.UserGUID.ToString, DataRowVersion.Original))
+        userGuid = GuidHelper.ObjectToGuid(ds.Tables(0).Rows(0).Item(Schema.User.Fields.GUID.ToString, DataRowVersion.Original))
 
         If userGuid = Guid.Empty Then
             Throw New ApplicationException("Unable to delete user.  The information that was provided to identify the user was invalid.")
@@ -265,12 +265,12 @@ Public Class Users
 #Region "Do_GetUserGUIDbyName"
     Private Sub Do_GetUserGUIDbyName(p_modState As Utilities.ModelState)
         Dim usrSchema As New Schema.User
-        Dim userName As String = p_modState.HashTable(usrSchema.Fn(Schema.User.Fields.UserName, False)).ToString()
+        Dim userName As String = p_modState.HashTable(usrSchema.Fn(Schema.User.Fields.User_Name, False)).ToString()
         Dim userRow As DataRow = GetUserRecordFromUserName(userName, True)
 
-        Dim userGUID As Guid = userRow(usrSchema.Fn(Schema.User.Fields.UserGUID, False))
+        Dim userGUID As Guid = userRow(usrSchema.Fn(Schema.User.Fields.GUID, False))
         ' Hashtable.Add throws if the model already holds a UserGUID entry under this key.
-        p_modState.HashTable.Add(usrSchema.Fn(Schema.User.Fields.UserGUID, False), userGUID)
+        p_modState.HashTable.Add(usrSchema.Fn(Schema.User.Fields.GUID, False), userGUID)
     End Sub
 #End Region
 
@@ -286,7 +286,7 @@ Public Class Users
         Dim qb As New DAOHelper.DAOCommandBuilder(daoHelper)
         qb.AddRawSQLText("SELECT " & profSchema.TableName & ".*, " & profAssocSchema.Fn(Schema.UserProfileAssociation.Fields.ProfileGUID, True))
         qb.AddRawSQLText(" FROM " & profAssocSchema.TableName & " INNER JOIN ")
-        qb.AddRawSQLText(profSchema.TableName & " ON " & profAssocSchema.SQLJoin(Schema.UserProfileAssociation.Fields.ProfileGUID, "=", profSchema.Fn(Schema.Profile.Fields.ProfileGUID, True)))
+        qb.AddRawSQLText(profSchema.TableName & " ON " & profAssocSchema.SQLJoin(Schema.UserProfileAssociation.Fields.ProfileGUID, "=", profSchema.Fn(Schema.Profile.Fields.GUID, True)))
         qb.AddRawSQLText(" WHERE ")
         qb.AddSQLExpression(profAssocSchema.Fn(Schema.UserProfileAssociation.Fields.UserGUID, False), "=", userGuid, DbType.Guid)
         qb.AddRawSQLText(" ORDER BY " & profAssocSchema.Fn(Schema.UserProfileAssociation.Fields.ProfileGUID, True))
@@ -317,7 +317,7 @@ Public Class Users
 
         If ds.Tables(0).Rows.Count > 0 Then
             For Each row As DataRow In ds.Tables(0).Rows
-                Dim workCenterGUID As Guid = StringManip.ObjectToGUID(row(Schema.ProfileWorkCenterAssociation.Fields.WorkCenterGUID.ToString))
+                Dim workCenterGUID As Guid = GuidHelper.ObjectToGuid(row(Schema.ProfileWorkCenterAssociation.Fields.WorkCenterGUID.ToString))
                 ' Keyed by the GUID's string form; a work center shared by several profiles is
                 ' added only once.
                 If workCenterList.Item(workCenterGUID.ToString) Is Nothing Then

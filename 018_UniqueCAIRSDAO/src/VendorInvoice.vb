@@ -111,7 +111,7 @@ Public Class VendorInvoice
         Dim _guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
         Dim _billingRun As New Schema.BillingPeriodRun
         Dim _available = False
-        Using _command As New DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.BillingPeriodRun.DTOBasic)
+        Using _command As New Root.DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.BillingPeriodRun.DTOBasic)
             _command.SearchGuidFieldName = _billingRun.Fn(Schema.BillingPeriodRun.Fields.BillingPeriodGUID, False)
             Dim _entityInstance = _command.TryLoadFirst(_guid)
             If _entityInstance IsNot Nothing Then
@@ -153,9 +153,9 @@ Public Class VendorInvoice
             Dim _fieldName As String = _displayList.SchemaRef.Fn(View.DynamicBillingBilledCallChargesSummary.Fields.CustomerAccountGUID, False)
             ' The outer group is OR-joined. It holds a null-ChargeGroupKey test, an AND group
             ' on the account field, and the caller's own search group when one exists.
-            Dim _generatedGroup As New Group(SearchOperator.orSearch)
+            Dim _generatedGroup As New Group(SearchOperator.[OR])
             _generatedGroup.Items.Add(Item.NewIsNullSearch(_displayList.SchemaRef.Fn(View.DynamicBillingBilledCallChargesSummary.Fields.ChargeGroupKey, False), True))
-            Dim _internalGroup As New Group(SearchOperator.andSearch)
+            Dim _internalGroup As New Group(SearchOperator.[AND])
             _internalGroup.AddItemToSearch(New Item(_fieldName, "=", _guid, DbType.Guid, "", SimpleSqlFunctionType.None))
             _internalGroup.AddItemToSearch(Item.NewIsNullSearch(_fieldName, True))
             _generatedGroup.Groups.Add(_internalGroup)
@@ -184,8 +184,8 @@ Public Class VendorInvoice
             Dim _guid As Guid = LoadDefaultAccountForCalls()
             Dim _displayList As New Display.Keys.VendorInvoiceCallChargeSummaryAll.DisplayList
             Dim _fieldName As String = _displayList.SchemaRef.Fn(View.VendorInvoiceCallChargeSummaryAll.Fields.CustomerAccountGUID, False)
-            Dim _generatedGroup As New Group(SearchOperator.orSearch)
-            Dim _internalGroup As New Group(SearchOperator.andSearch)
+            Dim _generatedGroup As New Group(SearchOperator.[OR])
+            Dim _internalGroup As New Group(SearchOperator.[AND])
             _internalGroup.AddItemToSearch(New Item(_fieldName, "=", _guid, DbType.Guid, "", SimpleSqlFunctionType.None))
             _internalGroup.AddItemToSearch(Item.NewIsNullSearch(_fieldName, True))
             _generatedGroup.Groups.Add(_internalGroup)
@@ -264,7 +264,7 @@ Public Class VendorInvoice
     ''' </summary>
     Private Sub LoadAppliedDiscrepancies(ByVal p_modelState As Utilities.ModelState)
         Dim _guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
-        Using _command As New DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.BillingPeriodInvoice.DTOBasic)
+        Using _command As New Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.BillingPeriodInvoice.DTOBasic)
             p_modelState.HashTable("BillingPeriodInvoice") = _command.TryLoadDataByGuid(_guid)
         End Using
     End Sub

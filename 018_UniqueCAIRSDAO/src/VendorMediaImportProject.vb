@@ -65,12 +65,12 @@ Public Class VendorMediaImportProject
         ActiveCall.ListByImportProject(p_modelState, Me.m_UserPrivs, True)
         Return
 
-      Case m_actionClass.LIST_ImportedCallsGroupLevel
+      Case m_actionClass.ListImportedCallsGroupLevel
         Dim ActiveCall_ImportedCallsGroupLevel As New ActiveCalls
         ActiveCall_ImportedCallsGroupLevel.ListByImportProjectGroup(p_modelState, Me.m_UserPrivs)
         Return
 
-      Case m_actionClass.LIST_ImportedCallsFileLevel
+      Case m_actionClass.ListImportedCallsFileLevel
         Dim ActiveCall_ImportedCallsFileLevel As New ActiveCalls
         ActiveCall_ImportedCallsFileLevel.ListByImportProject(p_modelState, Me.m_UserPrivs, False)
         Return
@@ -79,23 +79,23 @@ Public Class VendorMediaImportProject
         DoListImportedOneTimeCharges(p_modelState, View.VendorMediaImportEquipmentServiceDetailSingle.Fields.VendorMediaImportProjectGuid)
         Return
 
-      Case m_actionClass.LIST_ImportedOneTimeChargesGroupLevel
+      Case m_actionClass.ListImportedOneTimeChargesGroupLevel
         DoListImportedOneTimeCharges(p_modelState, View.VendorMediaImportEquipmentServiceDetailSingle.Fields.VendorMediaImportProjectGroupGuid)
         Return
 
-      Case m_actionClass.LIST_ImportedOneTimeChargesFileLevel
+      Case m_actionClass.ListImportedOneTimeChargesFileLevel
         DoListImportedOneTimeCharges(p_modelState, View.VendorMediaImportEquipmentServiceDetailSingle.Fields.VendorMediaImportProjectFileGuid)
         Return
 
-      Case m_actionClass.LIST_HasEverBeenImported
+      Case m_actionClass.ListHasEverBeenImported
         Do_HasEverBeenImported(p_modelState)
         Return
 
-      Case m_actionClass.LIST_HasEverBeenBilled
+      Case m_actionClass.ListHasEverBeenBilled
         Do_HasEverBeenBilled(p_modelState)
         Return
 
-      Case m_actionClass.UPDATE_RollBackImport
+      Case m_actionClass.UpdateRollBackImport
         Do_RollBack(p_modelState)
         Return
 

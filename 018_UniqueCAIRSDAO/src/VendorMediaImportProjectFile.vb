@@ -90,12 +90,12 @@ Public Class VendorMediaImportProjectFile
         Dim countInCallRecord As Integer
         With New Schema.View.EquipmentServiceItemAssignedList
             Dim fldOrigImpFileCallRecordGUID As String = .Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaProjectFileGUID)
-            Dim srchFile As New Group(SearchOperator.None)
+            Dim srchFile As New Group(SearchOperator.[AND])
             srchFile.AddItemToSearch(New Item(fldOrigImpFileCallRecordGUID, "=", fileGUID, DbType.Guid))
             countInCallRecord = CInt(ExecuteScalarBySearch(New DAOHelper(), .ViewName, "COUNT(*)", srchFile, False, True))
         End With
         With New Schema.CallRecord
-            Dim srchFile As New Group(SearchOperator.None)
+            Dim srchFile As New Group(SearchOperator.[AND])
             srchFile.AddItemToSearch(New Item(fldImpFileGUID, "=", fileGUID, DbType.Guid))
             countInBilledAssignment = CInt(ExecuteScalarBySearch(New DAOHelper(), .TableName, "COUNT(*)", srchFile, False, True))
         End With
@@ -121,12 +121,12 @@ Public Class VendorMediaImportProjectFile
     Private fldTmpListOrder As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Order)
     Private fldTmpListExclude As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Exclude)
     Private fldTmpColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.ColumnIndex)
-    Private fldTmpSrchType As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.SearchType)
+    Private fldTmpSrchType As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Search_Type)
     Private fldTmpValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Value)
-    Private fldTmpEndValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.EndValue)
-    Private fldTmpFiltGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FiltersGUID)
+    Private fldTmpEndValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.End_Value)
+    Private fldTmpFiltGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Row_FilterGUID)
     Private fldAltColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FiltersTemplateColumnGUIDIndex)
-    Private fldAltRelateCol As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnCairsRelatedColumnName)
+    Private fldAltRelateCol As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.AltMap_CAIRS_Related_Column_Name)
     Private fldAltBillCost As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnBillableCostTypeGUID)
     Private fldAltBillable As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnBillableItemGUID)
     Private fldAltMask As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnMask)
@@ -139,7 +139,7 @@ Public Class VendorMediaImportProjectFile
     Private fldCellPhoneImp As String = schCallRecord.Fn(Schema.CallRecord.Fields.CellPhoneImport)
     Private fldCallType As String = schCallRecord.Fn(Schema.CallRecord.Fields.CallType)
     Private fldCallDate As String = schCallRecord.Fn(Schema.CallRecord.Fields.CallDate)
-    Private fldCallTime As String = View.CallRecordList.Fields.CallTime.ToString
+    Private fldCallTime As String = View.CallRecordList.Fields.Call_Time.ToString
     Private fldCallCost As String = schCallRecord.Fn(Schema.CallRecord.Fields.CallCost)
     Private fldCallDura As String = schCallRecord.Fn(Schema.CallRecord.Fields.Duration)
     Private m_fldCallExtension As String = schCallRecord.Fn(Schema.CallRecord.Fields.Extension)
@@ -149,7 +149,7 @@ Public Class VendorMediaImportProjectFile
 
     ' Nested NumberPlanListing 
     Private schListing As New Schema.NumberPlanListing
-    Private Dir_Number As String = schListing.Fn(Schema.NumberPlanListing.Fields.DirectoryNumber)
+    Private Dir_Number As String = schListing.Fn(Schema.NumberPlanListing.Fields.Directory_Number)
 
     ' Nested EquipmentService for billable cost table  
     Private schBillable As New Schema.EquipmentServiceMain
@@ -176,14 +176,14 @@ Public Class VendorMediaImportProjectFile
     ' Nested VendorMediaImportTemplate for media and import type 
     Private schMediaTemplate As New Schema.VendorMediaImportTemplate
     Private fldTempGUID As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.GUID)
-    Private fldTempMediaType As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.MediaType)
+    Private fldTempMediaType As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.Media_Type)
     Private fldTempDelimGUID As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaImportDelimeterGUID)
-    Private fldTempColCount As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.ColumnCount)
-    Private fldTempHasHeader As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.HasHeader)
-    Private fldTempImportType As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.ImportType)
+    Private fldTempColCount As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.File_Column_Count)
+    Private fldTempHasHeader As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.File_Has_Header)
+    Private fldTempImportType As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.Import_Type)
     Private fldTempDefCallTypeGUID As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.DefaultCallTypeGUID)
-    Private fldTempCellPhoneImport As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.CellPhoneImport)
-    Private fldTempFixedWdStr As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.FixedwidthStr)
+    Private fldTempCellPhoneImport As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.Cell_Phone_Import)
+    Private fldTempFixedWdStr As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.Fixed_Width_String)
 
     ' Nested VendorMediaImportProjectFileRawDataRow class for accessing fields and tablename 
     Private schRawDataRow As New Schema.VendorMediaImportProjectFileRawDataRow
@@ -236,8 +236,8 @@ Public Class VendorMediaImportProjectFile
 
         ' Only files in Ready status are taken, ordered by group GUID so the files of one group
         ' are imported together.
-        Dim srch As New Group(SearchOperator.None)
-        srch.AddItemToSearch(New Item(fldFileStatus, "=", Schema.VendorMediaImportProjectFile.Status.Ready, DbType.Byte))
+        Dim srch As New Group(SearchOperator.[AND])
+        srch.AddItemToSearch(New Item(fldFileStatus, "=", DTO.Table.VendorMediaImportProjectFile.Status.Ready_To_Import, DbType.Byte))
         Dim dTable As DataTable
         dTable = DoSelectWithoutDisplay(schPrjFile.TableName, srch, False, " ORDER BY " + fldGrpGUID, 0, "*", Nothing, False, True)
 
@@ -248,7 +248,7 @@ Public Class VendorMediaImportProjectFile
                 ' Pause and shutdown are checked between files only, never inside a file.
                 DbPause.CheckPauseOrShutdown()
                 importCount += 1
-                progressHelper.UpdateMessage("Importing " & EndingsForNumbers.ordinal(importCount) & " file of " & totalImportCount & " file" & EndingsForNumbers.plurals(totalImportCount), DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+                progressHelper.UpdateMessage("Importing " & EndingsForNumbers.ordinal(importCount) & " file of " & totalImportCount & " file" & EndingsForNumbers.plurals(totalImportCount), DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
                 Do_Import_Individual_VendorMediaFile(dRow, progressHelper)
             Next
         End Using
@@ -309,7 +309,7 @@ Public Class VendorMediaImportProjectFile
     ''' Setting Ready lets the next import run pick the file up again.
     ''' </summary>
     Private Sub UpdateFileStatus(ByVal p_fileGUID As Guid)
-        Dim status As Schema.VendorMediaImportProjectFile.Status = Schema.VendorMediaImportProjectFile.Status.Ready
+        Dim status As DTO.Table.VendorMediaImportProjectFile.Status = DTO.Table.VendorMediaImportProjectFile.Status.Ready_To_Import
         Dim dbHelper As New DAOHelper
         Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
         builder.AddRawSQLText("UPDATE " & schPrjFile.TableName & " SET ")
@@ -361,14 +361,14 @@ Public Class VendorMediaImportProjectFile
         ' Update the Status of the Result Dictionary File GUID to "2 for VMIStatus.Ready " to "3 for VMIStatus.InProgress " before it attempts importing each row of data
         Dim fileGUID As Guid = GuidHelper.ObjectToGuid(dRow(fldFileGUID))
         Dim prjGrpGUID As Guid = GuidHelper.ObjectToGuid(dRow(fldGrpGUID))
-        Update_FileStatus(fileGUID, Schema.VendorMediaImportProjectFile.Status.InProgress)
+        Update_FileStatus(fileGUID, DTO.Table.VendorMediaImportProjectFile.Status.Importing)
         'Attempt importing each row of data
         If Do_Import(fileGUID, prjGrpGUID, progressHelper) Then
             ' Update the Status of Result Dictionary File GUID to "4 for VMIStatus.Imported "  if the imported is successful
-            Update_FileStatus(fileGUID, Schema.VendorMediaImportProjectFile.Status.Imported)
+            Update_FileStatus(fileGUID, DTO.Table.VendorMediaImportProjectFile.Status.Completed)
         Else
             ' Update the Status of Result Dictionary File GUID to "5 for VMIStatus.ImportFailed "  if the imported is failed
-            Update_FileStatus(fileGUID, Schema.VendorMediaImportProjectFile.Status.ImportFailed)
+            Update_FileStatus(fileGUID, DTO.Table.VendorMediaImportProjectFile.Status.Failed)
         End If
 
     End Sub
@@ -427,7 +427,7 @@ Public Class VendorMediaImportProjectFile
         Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
 
         With New View.VendorMediaImportProjectFileRawDataList()
-            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.RawRowData)
+            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
             Dim fldprjGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportProjectGuid)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select " & fldRowData)
@@ -460,7 +460,7 @@ Public Class VendorMediaImportProjectFile
         Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
 
         With New View.VendorMediaImportProjectFileRawDataList
-            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.RawRowData)
+            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
             Dim fldprjGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportProjectGuid)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select Count(*)")
@@ -485,7 +485,7 @@ Public Class VendorMediaImportProjectFile
         Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
 
         With New View.VendorMediaImportProjectFileRawDataList()
-            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.RawRowData)
+            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
             Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportGuid)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select " & fldRowData)
@@ -517,7 +517,7 @@ Public Class VendorMediaImportProjectFile
         Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
 
         With New View.VendorMediaImportProjectFileRawDataList()
-            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.RawRowData)
+            Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
             Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportGuid)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select Count(*)")
@@ -657,11 +657,11 @@ Public Class VendorMediaImportProjectFile
     Private Function Does_Exclude_Match(ByVal p_element As String, ByVal p_srchType As Utilities.Search.SearchTypes.SearchType, ByVal p_value As String, Optional ByVal p_endVal As String = Nothing) As Boolean
         Try
             Select Case p_srchType
-                Case Utilities.Search.SearchTypes.SearchType.BeginsWith
+                Case Utilities.Search.SearchTypes.SearchType.Begins_With
                     Return p_element.StartsWith(p_value)
                 Case Utilities.Search.SearchTypes.SearchType.Contains
                     Return p_element.Contains(p_value)
-                Case Utilities.Search.SearchTypes.SearchType.IsEqualTo
+                Case Utilities.Search.SearchTypes.SearchType.Equal_To
                     Return p_element.Equals(p_value)
                 Case Utilities.Search.SearchTypes.SearchType.IsGreaterThan
                     Return (CDbl(p_element) > CDbl(p_value))
@@ -674,7 +674,7 @@ Public Class VendorMediaImportProjectFile
                     ' element of 5 or 10 is not excluded. A value that will not convert to Double
                     ' lands in the Catch and returns False, so the row is kept.
                     Return (CDbl(p_element) > CDbl(p_value)) And (CDbl(p_element) < CDbl(p_endVal))
-                Case Utilities.Search.SearchTypes.SearchType.NotContains
+                Case Utilities.Search.SearchTypes.SearchType.Not_Contains
                     Return Not p_element.Contains(p_value)
                 Case Utilities.Search.SearchTypes.SearchType.IsNotEqualTo
                     Return Not p_element.Equals(p_value)
@@ -778,7 +778,7 @@ Public Class VendorMediaImportProjectFile
     End Sub
     Private Function SearchResult(ByVal p_newValue As String, ByVal p_srchType As Utilities.Search.SearchTypes.SearchType, ByVal p_sValue As String, ByVal p_eValue As String) As Boolean
         Select Case p_srchType
-            Case Utilities.Search.SearchTypes.SearchType.BeginsWith
+            Case Utilities.Search.SearchTypes.SearchType.Begins_With
                 Return p_newValue.StartsWith(p_sValue)
             Case Utilities.Search.SearchTypes.SearchType.Range
                 ' These comparisons are on strings, not numbers. Range is inclusive at both ends,
@@ -786,7 +786,7 @@ Public Class VendorMediaImportProjectFile
                 Return (p_sValue <= p_newValue) AndAlso Not (p_newValue > p_eValue)
             Case Utilities.Search.SearchTypes.SearchType.Contains
                 Return p_newValue.Contains(p_sValue)
-            Case Utilities.Search.SearchTypes.SearchType.IsEqualTo
+            Case Utilities.Search.SearchTypes.SearchType.Equal_To
                 Return (p_newValue = p_sValue)
             Case Utilities.Search.SearchTypes.SearchType.IsGreaterThan
                 Return p_newValue > p_sValue
@@ -794,7 +794,7 @@ Public Class VendorMediaImportProjectFile
                 Return p_newValue < p_sValue
             Case Utilities.Search.SearchTypes.SearchType.IsNull
                 Return p_newValue.Equals(String.Empty)
-            Case Utilities.Search.SearchTypes.SearchType.NotContains
+            Case Utilities.Search.SearchTypes.SearchType.Not_Contains
                 Return Not p_newValue.Contains(p_sValue)
             Case Utilities.Search.SearchTypes.SearchType.IsNotEqualTo
                 Return Not p_newValue.Equals(p_sValue)
@@ -948,7 +948,7 @@ Public Class VendorMediaImportProjectFile
     ''' </summary>
     Private Function Is_Cell_Phone_Importing(ByVal p_templateGUID As Guid) As Boolean
         Dim templateTable As DataTable
-        Dim srch As New Group(SearchOperator.None)
+        Dim srch As New Group(SearchOperator.[AND])
         srch.AddItemToSearch(New Item(fldTmpListGUID, "=", p_templateGUID, DbType.Guid))
         templateTable = DoSelectWithoutDisplay(schMediaTemplate.TableName, srch, True, Nothing, 0, "*", Nothing, False, True)
 
@@ -959,7 +959,7 @@ Public Class VendorMediaImportProjectFile
     End Function
     ' get the mapping table for each template
     Private Function GetExcludeFilter(ByVal p_templateGUID As Guid) As DataTable
-        Dim srchBuilder As New Group(SearchOperator.None)
+        Dim srchBuilder As New Group(SearchOperator.[AND])
         srchBuilder.AddItemToSearch(New Item(fldTmpListGUID, "=", p_templateGUID, DbType.Guid))
         srchBuilder.AddItemToSearch(New Item(fldTmpFiltGUID, " IS NOT ", DBNull.Value, DbType.Guid))
         srchBuilder.AddItemToSearch(New Item(fldTmpListExclude, "=", 1, DbType.Boolean))
@@ -969,7 +969,7 @@ Public Class VendorMediaImportProjectFile
 
     ' get the mapping table for each template
     Private Function GetAltMapFilter(ByVal p_templateGUID As Guid) As DataTable
-        Dim srchBuilder As New Group(SearchOperator.None)
+        Dim srchBuilder As New Group(SearchOperator.[AND])
         srchBuilder.AddItemToSearch(New Item(fldTmpListGUID, "=", p_templateGUID, DbType.Guid))
         srchBuilder.AddItemToSearch(New Item(fldTmpFiltGUID, " IS NOT ", DBNull.Value, DbType.Guid))
         srchBuilder.AddItemToSearch(New Item(fldTmpListExclude, "=", 0, DbType.Boolean))
@@ -1012,7 +1012,7 @@ Public Class VendorMediaImportProjectFile
         Dim mediatype As DTO.Table.VendorMediaImportTemplate.MediaType = CType(CByte(p_templateRow(fldTempMediaType)), DTO.Table.VendorMediaImportTemplate.MediaType)
         ' A delimited template without a delimiter stops before any row is read. The file then
         ' becomes ImportFailed and its counts are left untouched.
-        If mediatype = DTO.Table.VendorMediaImportTemplate.MediaType.Delimited AndAlso IsFixedWidth = False AndAlso delim = String.Empty Then Return False
+        If mediatype = DTO.Table.VendorMediaImportTemplate.MediaType.Delimited_File AndAlso IsFixedWidth = False AndAlso delim = String.Empty Then Return False
 
         Dim columnCount As Integer = CInt(p_templateRow(fldTempColCount))
         Dim hasHeader As Boolean = CBool(p_templateRow(fldTempHasHeader))
@@ -1133,7 +1133,7 @@ Public Class VendorMediaImportProjectFile
                 ' records were written.
                 DeleteImportedRawRecords(rawDelGrpGUID)
             Loop
-            progressHelper.UpdateMessage("", DTO.Table.ServiceManagerLogging.NotificationLevel.Debug)
+            progressHelper.UpdateMessage("", DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
 
         Finally
             ' The bulk copy connection closes on every exit, including the early Return False.
@@ -1736,7 +1736,7 @@ Public Class VendorMediaImportProjectFile
         Dim setTable As New Schema.BilledAssignmentSetMainAssoc
 
         Dim fldBaGUID As String = setTable.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID)
-        Dim fldSetGUID As String = setTable.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentSetGUID)
+        Dim fldSetGUID As String = setTable.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID)
         Dim srchItem As New Item(fldSetGUID, "=", p_setGUID, DbType.Guid)
         Dim dTable As DataTable = DoSelectWithoutDisplay(setTable.TableName, srchItem, True)
         If dTable.Rows.Count > 0 Then
@@ -1769,7 +1769,7 @@ Public Class VendorMediaImportProjectFile
         If p_cellGUID = Guid.Empty Then Return Guid.Empty
         Dim setTable As New Schema.BilledAssignmentCellPhoneAssoc
         Dim fldBaGUID As String = setTable.Fn(Schema.BilledAssignmentCellPhoneAssoc.Fields.BilledAssignmentGUID)
-        Dim fldCellGUID As String = setTable.Fn(Schema.BilledAssignmentCellPhoneAssoc.Fields.CellPhoneMainGUID)
+        Dim fldCellGUID As String = setTable.Fn(Schema.BilledAssignmentCellPhoneAssoc.Fields.CellPhoneGUID)
         Dim srchItem As New Item(fldCellGUID, "=", p_cellGUID, DbType.Guid)
         Dim dTable As DataTable = DoSelectWithoutDisplay(setTable.TableName, srchItem, True)
         If dTable.Rows.Count > 0 Then
@@ -1803,7 +1803,7 @@ Public Class VendorMediaImportProjectFile
         Dim fldAssignGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID)
         Dim fldItemGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
         Dim fldIDate As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.InventoryDate)
-        Dim fldOneTimeCost As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.OneTimeCost)
+        Dim fldOneTimeCost As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.Adjusted_One_Time_Cost)
         Dim fldNbrOfUnits As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.NumberOfUnits)
         Dim fldImpPrjGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGUID)
         Dim fldImpPrjGrpGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGroupGUID)
@@ -2007,13 +2007,13 @@ Public Class VendorMediaImportProjectFile
     ''' ImportDate is written only for Imported, so ImportFailed and InProgress keep the previous
     ''' date.
     ''' </summary>
-    Private Sub Update_FileStatus(ByVal p_fileGUID As Guid, ByVal status As Schema.VendorMediaImportProjectFile.Status)
+    Private Sub Update_FileStatus(ByVal p_fileGUID As Guid, ByVal status As DTO.Table.VendorMediaImportProjectFile.Status)
         Dim dbHelper As New DAOHelper
         Dim cConn As System.Data.Common.DbConnection = dbHelper.DB.CreateConnection
         Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
         builder.AddRawSQLText("UPDATE " & schPrjFile.TableName & " SET ")
         builder.AddSQLExpression(fldFileStatus, " = ", status, DbType.Byte)
-        If status = Schema.VendorMediaImportProjectFile.Status.Imported Then
+        If status = DTO.Table.VendorMediaImportProjectFile.Status.Completed Then
             builder.AddCommaToSQLText()
             builder.AddSQLExpression(fldImportDate, " = ", Now, DbType.Date)
         End If
@@ -2033,7 +2033,7 @@ Public Class VendorMediaImportProjectFile
 
         Dim bCostTypetbl As New Schema.EquipmentServiceType
 
-        Dim fldPolicy As String = bCostTypetbl.Fn(Schema.EquipmentServiceType.Fields.InventoryPolicy)
+        Dim fldPolicy As String = bCostTypetbl.Fn(Schema.EquipmentServiceType.Fields.Inventory_Policy)
         Dim dTable As DataTable = GetBillableCostTypeRow(bCostTypeGUID)
         Return CType(CByte(dTable.Rows(0)(fldPolicy)), Schema.EquipmentServiceType.InventoryPolicy)
 
@@ -2133,7 +2133,7 @@ Public Class VendorMediaImportProjectFile
                 Throw New ApplicationException("Vendor recurring charge data is not supported by this import.  Please use the Vendor Invoice Import instead.")
             Case Else
                 'Fixed Cost Type: If there is a record with BillableCostTypeGUID 
-                Dim srch As New Group(SearchOperator.None)
+                Dim srch As New Group(SearchOperator.[AND])
                 srch.AddItemToSearch(New Item(fldTempColGUID, "=", p_templateGUID, DbType.Guid))
                 srch.AddItemToSearch(New Item(fldBillCost, " IS NOT ", DBNull.Value, DbType.Guid))
 
@@ -2173,7 +2173,7 @@ Public Class VendorMediaImportProjectFile
         Else
             p_modelstate.HashTable.Add("IsValid", True)
             p_modelstate.HashTable.Add("Name", dTable.Rows(0)(fldPrjFileName).ToString)
-            If CInt(dTable.Rows(0)(fldStatus)) <> Schema.VendorMediaImportProjectFile.Status.Imported Then
+            If CInt(dTable.Rows(0)(fldStatus)) <> DTO.Table.VendorMediaImportProjectFile.Status.Completed Then
                 p_modelstate.HashTable.Add("IsImported", False)
             Else
                 p_modelstate.HashTable.Add("IsImported", True)
@@ -2284,7 +2284,7 @@ Public Class VendorMediaImportProjectFile
             builderBase.AddRawSQLText(" SET ")
 
             ' Change the status to Roll Back - 6
-            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Status), "=", Schema.VendorMediaImportProjectFile.Status.RollBack, DbType.Byte)
+            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Status), "=", DTO.Table.VendorMediaImportProjectFile.Status.Roll_Back, DbType.Byte)
 
             builderBase.AddCommaToSQLText()
             ' Reset Failure Count
@@ -2354,7 +2354,7 @@ Public Class VendorMediaImportProjectFile
         Dim itm As New Item(fldImpGrpGUID, "=", vmiGrpGUID, DbType.Guid)
         Dim dTable As DataTable = DoSelectWithoutDisplay(tableFile.TableName, itm, True)
         For Each dRow As DataRow In dTable.Rows
-            If CByte(dRow(fldStatus)) = Schema.VendorMediaImportProjectFile.Status.Ready Then
+            If CByte(dRow(fldStatus)) = DTO.Table.VendorMediaImportProjectFile.Status.Ready_To_Import Then
                 Return True
             End If
         Next
@@ -2365,9 +2365,9 @@ Public Class VendorMediaImportProjectFile
     Private Sub Do_ListImportedByDate(ByVal p_modelState As ModelState)
         Dim iSearchStatus As New Item(fldFileStatus,
                                       "=",
-                                      Schema.VendorMediaImportProjectFile.Status.Imported,
+                                      DTO.Table.VendorMediaImportProjectFile.Status.Completed,
                                       DbType.Byte)
-        Dim grp As New Group(SearchOperator.None)
+        Dim grp As New Group(SearchOperator.[AND])
         Dim key As String = "VendorMediaImportProjectFile.List"
         ' The list is ordered by status, then by the newest import date first.
         Dim dsComp As DataSet = DoList_WithSearch(p_modelState,

@@ -51,9 +51,9 @@ Public Class VendorMediaImportProjectGroupList
       ' The project must already exist. With no matching GUID, Rows(0) throws.
       Dim p_vmi_ProjectRow As DataRow = p_vmi_Project_DataTable.Rows(0)
 
-      Dim fOPrjName As String = p_vmi_ProjectRow(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ProjectName, False)).ToString
+      Dim fOPrjName As String = p_vmi_ProjectRow(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.Import_Name, False)).ToString
       Dim fNPrjName As String = p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.Vendor_Media_Import_Name, False)).ToString
-      Dim fOPrjExchGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmi_ProjectRow(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ExchangeRatesGUID, False)))
+      Dim fOPrjExchGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmi_ProjectRow(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ExchangeRateGUID, False)))
       Dim fNPrjExchGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.ExchangeGUID, False)))
       Dim fNPrjDftInstDate As Nullable(Of Date) = Utilities.ConvHelper.TryDate(p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.Default_Install_Date, False)))
 
@@ -85,9 +85,9 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddRawSQLText(fVendorMediaImportProject.TableName)
       commandBuilder.AddSetClause()
 
-      commandBuilder.AddSQLExpression(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ProjectName, False), "=", newImportName, DbType.String)
+      commandBuilder.AddSQLExpression(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.Import_Name, False), "=", newImportName, DbType.String)
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddSQLExpression(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ExchangeRatesGUID, False), "=", exchGUID, DbType.Guid)
+      commandBuilder.AddSQLExpression(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ExchangeRateGUID, False), "=", exchGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
 
       Dim strDefaultInstallDate As String = fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.Default_Install_Date, False)
@@ -120,11 +120,11 @@ Public Class VendorMediaImportProjectGroupList
 
       Dim vmigl_VendorMediaImportProjectGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.VendorMediaImportProjects_GUID, False)
       Dim vmigl_VendorMediaImportGroupGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.VendorMediaImportGroupGUID, False)
-      Dim vmigl_Vendor_GUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Vendor_GUID, False)
+      Dim vmigl_Vendor_GUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.VendorGUID, False)
       Dim vmigl_TemplateGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.TemplateGUID, False)
       Dim vmigl_Vendor_Media_Import_Name_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Vendor_Media_Import_Name, False)
       Dim vmigl_ExchangeGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.ExchangeGUID, False)
-      Dim vmigl_FiscalYear_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.FiscalYear, False)
+      Dim vmigl_FiscalYear_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Fiscal_Year, False)
       Dim vmigl_Month_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Month, False)
 
       If fModelDataTable.Rows.Count > 0 Then
@@ -182,16 +182,16 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorGUID, False))
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.ProjectName, False))
+      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.Import_Name, False))
       ' Without an exchange rate the column is omitted entirely, not set to NULL.
       If exchangeRateGUID IsNot DBNull.Value Then
          commandBuilder.AddCommaToSQLText()
-         commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.ExchangeRatesGUID, False))
+         commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.ExchangeRateGUID, False))
       End If
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.Month, False))
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.FiscalYear, False))
+      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.Fiscal_Year, False))
 
       ' Same rule as the exchange rate: a missing install date leaves the column out.
       If newInstallDate.HasValue Then
@@ -208,15 +208,15 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorGUID, False), vendorGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.ProjectName, False), Import_Name, DbType.String)
+      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.Import_Name, False), Import_Name, DbType.String)
       If exchangeRateGUID IsNot DBNull.Value Then
          commandBuilder.AddCommaToSQLText()
-         commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.ExchangeRatesGUID, False), Utilities.GuidHelper.ObjectToGuid(exchangeRateGUID), DbType.Guid)
+         commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.ExchangeRateGUID, False), Utilities.GuidHelper.ObjectToGuid(exchangeRateGUID), DbType.Guid)
       End If
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.Month, False), p_Month, DbType.Byte)
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.FiscalYear, False), FiscalYear, DbType.String)
+      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.Fiscal_Year, False), FiscalYear, DbType.String)
 
       If newInstallDate.HasValue Then
          commandBuilder.AddCommaToSQLText()
@@ -257,7 +257,7 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjectGroupList_GUID, False))
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorTemplate_GUID, False))
+      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorMediaTemplateGUID, False))
       commandBuilder.AddRawSQLText(") VALUES ")
 
 
@@ -267,7 +267,7 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjectGroupList_GUID, False), projectGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorTemplate_GUID, False), templateGUID, DbType.Guid)
+      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaTemplateGUID, False), templateGUID, DbType.Guid)
       commandBuilder.AddRawSQLText(")")
 
       Dim iRecAffctd As Integer = dataHelper.DB.ExecuteNonQuery(commandBuilder.BuildDbCommand(True))

@@ -69,7 +69,7 @@ Public Class VendorMediaImportTemplateColumns
 
     Private Sub GetDropdownBillableCostType(ByVal p_modelState As ModelState)
 
-        Dim eqsrvMain As New EquipmentServiceMain
+        Dim eqsrvMain As New Common.Schema.EquipmentServiceMain
         eqsrvMain.LoadBillableCostTypeTable(p_modelState)
 
 
@@ -150,10 +150,10 @@ Public Class VendorMediaImportTemplateColumns
         ' the table-based query, which adds a Quantity column only for ManageItems.
         Select Case policy
 
-            Case EquipmentServiceType.InventoryPolicy.ManageEachItem
+            Case Common.Schema.EquipmentServiceType.InventoryPolicy.ManageEachItem
                 GetDropdown_ForBillableItem_ManageEachItemPolicy(p_modelState, policy, equipGuid, helper)
 
-            Case EquipmentServiceType.InventoryPolicy.ManageItems
+            Case Common.Schema.EquipmentServiceType.InventoryPolicy.ManageItems
                 GetDropdown_ForBillableItem_OtherPolicy(p_modelState, policy, equipGuid, helper)
 
             Case Else
@@ -166,14 +166,14 @@ Public Class VendorMediaImportTemplateColumns
     Friend Function GetInventoryPolicyForEquipment(ByVal p_daohelper As DAOHelper, ByVal billCostGuid As Guid) As Schema.EquipmentServiceType.InventoryPolicy
         'assuming that this is indeed billed by item type   If billcosttype = item, then this procedure will not run anyway since we 
         'don't offer item choices unless type is item
-        Dim billCost As New EquipmentServiceMain
+        Dim billCost As New Common.Schema.EquipmentServiceMain
         ' There are two scalar lookups. The EquipmentServiceMain record with this GUID gives its
         ' EquipmentGUID, and the EquipmentServiceType record with that GUID gives its
         ' InventoryPolicy.
-        Dim equipTypeGuid As Guid = CType(ExecuteScalarByRecord(p_daohelper, billCost.TableName, billCost.Fn(EquipmentServiceMain.Fields.EquipmentGUID, False), billCostGuid, "GUID", False), Guid)
+        Dim equipTypeGuid As Guid = CType(ExecuteScalarByRecord(p_daohelper, billCost.TableName, billCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentGUID, False), billCostGuid, "GUID", False), Guid)
 
-        Dim equipType As New EquipmentServiceType
-        Dim policy As Object = ExecuteScalarByRecord(p_daohelper, equipType.TableName, equipType.Fn(EquipmentServiceType.Fields.InventoryPolicy, False), equipTypeGuid, "GUID", False)
+        Dim equipType As New Common.Schema.EquipmentServiceType
+        Dim policy As Object = ExecuteScalarByRecord(p_daohelper, equipType.TableName, equipType.Fn(Common.Schema.EquipmentServiceType.Fields.Inventory_Policy, False), equipTypeGuid, "GUID", False)
         ' If the lookup returns DBNull, CByte throws InvalidCastException. A value outside 0 to
         ' 255 throws OverflowException.
         Return CType(CByte(policy), EquipmentServiceType.InventoryPolicy)
@@ -190,7 +190,7 @@ Public Class VendorMediaImportTemplateColumns
         'WherClause 1 --items in this equipment (active and not active), and the item has to be available
 
         'the assigned item is needed for the availability check
-        Dim itemGuid As Guid = CType(p_modelState.HashTable(EquipmentServiceAssignedItem.Fields.BillableItemGUID.ToString), Guid)
+        Dim itemGuid As Guid = CType(p_modelState.HashTable(Common.Schema.EquipmentServiceAssignedItem.Fields.BillableItemGUID.ToString), Guid)
 
         'we need the billing type guid
         Dim billTypeValue As Object = p_modelState.HashTable(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BillableTypeGUID.ToString)
@@ -245,7 +245,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim cmdDropdowns As DAOHelper.DAOCommandBuilder
         Dim arrSecondAndThirdColumns() As String
 
-        If policy = EquipmentServiceType.InventoryPolicy.ManageItems Then
+        If policy = Common.Schema.EquipmentServiceType.InventoryPolicy.ManageItems Then
             arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Quantity, False)}
         Else
             arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False)}
@@ -311,11 +311,11 @@ Public Class VendorMediaImportTemplateColumns
 
     Private Sub GetDropdown_ForDataset_BillableCostGUID(ByVal p_modelState As ModelState, ByVal ds As DataSet)
 
-        Dim eqsrvMain As New EquipmentServiceMain
+        Dim eqsrvMain As New Common.Schema.EquipmentServiceMain
         Dim dtIdentity As DataTable = ds.Tables(0)
         Dim recordGuid As Guid = CType(p_modelState.HashTable("GUID"), Guid)
-        Dim dtDrop1 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableDescription, False))
-        Dim dtDrop2 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableID, False))
+        Dim dtDrop1 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False))
+        Dim dtDrop2 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False))
 
         Dim strEquipColumndata As String = dtIdentity.Columns(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString).Caption
         ' DataColumn.Caption already returns ColumnName when no caption was set. This fallback
@@ -326,16 +326,16 @@ Public Class VendorMediaImportTemplateColumns
 
         ' dtDrop1 lists descriptions. Its description column becomes DataVALUE with the caption of
         ' the BillableItemGUID column, and its ID column is renamed to strColumn2Data.
-        dtDrop1.Columns(eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableDescription, False)).Caption = strEquipColumndata
-        dtDrop1.Columns(eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = "DataVALUE"
-        dtDrop2.Columns(eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = strEquipColumndata
+        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).Caption = strEquipColumndata
+        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = "DataVALUE"
+        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = strEquipColumndata
 
         Dim strColumn2Data As String = Replace(View.EquipmentServiceMainDropdown.Fields.ServiceTypeName.ToString, "_", Space(1))
 
-        dtDrop2.Columns(eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableID, False)).Caption = strColumn2Data
-        dtDrop2.Columns(eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableID, False)).ColumnName = "DataVALUE"
+        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).Caption = strColumn2Data
+        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).ColumnName = "DataVALUE"
 
-        dtDrop1.Columns(eqsrvMain.Fn(EquipmentServiceMain.Fields.BillableID, False)).ColumnName = strColumn2Data
+        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).ColumnName = strColumn2Data
 
         GetDropdown_ForDataset_ApplyDropdown(ds, dtDrop1, View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString)
         FillMissingDataValueField(dtDrop2, "(none)")
@@ -349,7 +349,7 @@ Public Class VendorMediaImportTemplateColumns
     ''' GUIDs there is no WHERE clause, and every record is returned. Repeated GUIDs only add
     ''' redundant OR terms.
     ''' </summary>
-    Private Function GetDropdown_ForDataset_BillableCostGUID_BuildTable(ByVal p_modelState As ModelState, ByVal ds As DataSet, ByVal schDropCost As EquipmentServiceMain, ByVal whichField As String) As DataTable
+    Private Function GetDropdown_ForDataset_BillableCostGUID_BuildTable(ByVal p_modelState As ModelState, ByVal ds As DataSet, ByVal schDropCost As Common.Schema.EquipmentServiceMain, ByVal whichField As String) As DataTable
 
         Dim schMediaImportCol As New Schema.VendorMediaImportTemplateColumn
         ' DataTableCollection returns Nothing for an unknown table name, and the check below then
@@ -360,16 +360,16 @@ Public Class VendorMediaImportTemplateColumns
         Dim daohelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdDrop As New DAOHelper.DAOCommandBuilder(daohelper)
         cmdDrop.AddRawSQLText("SELECT DISTINCT ")
-        cmdDrop.AddRawSQLText(schDropCost.Fn(EquipmentServiceMain.Fields.GUID, False))
+        cmdDrop.AddRawSQLText(schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.GUID, False))
         cmdDrop.AddCommaToSQLText()
 
         'since a name can live in one of two fields, whichever one we are not using to populate the choices we'll use if we need to populate the text
         'for a guid
         Dim otherSecondField As String
-        If whichField = schDropCost.Fn(EquipmentServiceMain.Fields.BillableDescription, False) Then
-            otherSecondField = schDropCost.Fn(EquipmentServiceMain.Fields.BillableID, False)
+        If whichField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False) Then
+            otherSecondField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)
         Else
-            otherSecondField = schDropCost.Fn(EquipmentServiceMain.Fields.BillableDescription, False)
+            otherSecondField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)
         End If
 
         cmdDrop.AddRawSQLText(whichField)
@@ -388,7 +388,7 @@ Public Class VendorMediaImportTemplateColumns
 
                 ' it is possible that an item has no media yet, then nothing to do
                 If guidReceived <> Guid.Empty Then
-                    group.AddItemToSearch(New Item(schDropCost.Fn(EquipmentServiceMain.Fields.GUID, False), "=", guidReceived, DbType.Guid, "", SimpleSqlFunctionType.None))
+                    group.AddItemToSearch(New Item(schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.GUID, False), "=", guidReceived, DbType.Guid, "", SimpleSqlFunctionType.None))
                 End If
             Next row
 
@@ -404,7 +404,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim dt As DataTable = daohelper.FillDataTable(cmdDrop.BuildDbCommand(True), schDropCost.TableName, True, False)
         ' The key column is renamed ValueKEY here. The text column keeps its field name for the
         ' caller to rename.
-        dt.Columns(schDropCost.Fn(EquipmentServiceMain.Fields.GUID, False)).ColumnName = "ValueKEY"
+        dt.Columns(schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.GUID, False)).ColumnName = "ValueKEY"
 
         Return dt
 
@@ -412,12 +412,12 @@ Public Class VendorMediaImportTemplateColumns
 
     Private Sub GetDropdown_ForDataset_BillableItemGUID(ByVal p_modelState As ModelState, ByVal ds As DataSet)
 
-        Dim schDropItem As New EquipmentServiceItem
+        Dim schDropItem As New Common.Schema.EquipmentServiceItem
         Dim dt As DataTable = GetDropdown_ForDataset_BillableItemGUID_BuildTable(p_modelState, ds, schDropItem)
 
 
         FillMissingDataValueField(dt, "(none)")
-        GetDropdown_ForDataset_ApplyDropdown(ds, dt, EquipmentServiceAssignedItem.Fields.BillableItemGUID.ToString)
+        GetDropdown_ForDataset_ApplyDropdown(ds, dt, Common.Schema.EquipmentServiceAssignedItem.Fields.BillableItemGUID.ToString)
 
     End Sub
 
@@ -427,7 +427,7 @@ Public Class VendorMediaImportTemplateColumns
     ''' all items. Both the key and text columns are renamed here, while the cost version leaves its
     ''' text column for the caller to rename.
     ''' </summary>
-    Private Function GetDropdown_ForDataset_BillableItemGUID_BuildTable(ByVal p_modelState As ModelState, ByVal ds As DataSet, ByVal schDropItem As EquipmentServiceItem) As DataTable
+    Private Function GetDropdown_ForDataset_BillableItemGUID_BuildTable(ByVal p_modelState As ModelState, ByVal ds As DataSet, ByVal schDropItem As Common.Schema.EquipmentServiceItem) As DataTable
 
         Dim schMediaImportCol As New Schema.VendorMediaImportTemplateColumn
         Dim datasourceTable As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(schMediaImportCol.TableName)
@@ -436,13 +436,13 @@ Public Class VendorMediaImportTemplateColumns
         Dim daohelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdDrop As New DAOHelper.DAOCommandBuilder(daohelper)
         cmdDrop.AddRawSQLText("SELECT DISTINCT ")
-        cmdDrop.AddRawSQLText(schDropItem.Fn(EquipmentServiceItem.Fields.GUID, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.GUID, False))
         cmdDrop.AddCommaToSQLText()
-        cmdDrop.AddRawSQLText(schDropItem.Fn(EquipmentServiceItem.Fields.BillableID, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.BillableID, False))
         cmdDrop.AddCommaToSQLText()
-        cmdDrop.AddRawSQLText(schDropItem.Fn(EquipmentServiceItem.Fields.Cost, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Cost, False))
         cmdDrop.AddCommaToSQLText()
-        cmdDrop.AddRawSQLText(schDropItem.Fn(EquipmentServiceItem.Fields.ServiceTypeGUID, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False))
         cmdDrop.AddRawSQLText(" FROM ")
         cmdDrop.AddRawSQLText(schDropItem.TableName)
 
@@ -454,7 +454,7 @@ Public Class VendorMediaImportTemplateColumns
 
                 ' it is possible that an item has no media yet, then nothing to do
                 If guidReceived <> Guid.Empty Then
-                    group.AddItemToSearch(New Item(schDropItem.Fn(EquipmentServiceItem.Fields.GUID, False), "=", guidReceived, DbType.Guid, "", SimpleSqlFunctionType.None))
+                    group.AddItemToSearch(New Item(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.GUID, False), "=", guidReceived, DbType.Guid, "", SimpleSqlFunctionType.None))
                 End If
             Next row
 
@@ -465,11 +465,11 @@ Public Class VendorMediaImportTemplateColumns
         End If
 
         cmdDrop.AddRawSQLText(" ORDER BY ")
-        cmdDrop.AddRawSQLText(schDropItem.Fn(EquipmentServiceItem.Fields.BillableID, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.BillableID, False))
 
         Dim dt As DataTable = daohelper.FillDataTable(cmdDrop.BuildDbCommand(True), schDropItem.TableName, True, False)
-        dt.Columns(schDropItem.Fn(EquipmentServiceItem.Fields.GUID, False)).ColumnName = "ValueKEY"
-        dt.Columns(schDropItem.Fn(EquipmentServiceItem.Fields.BillableID, False)).ColumnName = "DataVALUE"
+        dt.Columns(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.GUID, False)).ColumnName = "ValueKEY"
+        dt.Columns(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.BillableID, False)).ColumnName = "DataVALUE"
 
         Return dt
 
@@ -481,9 +481,9 @@ Public Class VendorMediaImportTemplateColumns
         '           third column is column 2 data populated only with the equipment items entered in this specific package
 
         Dim ds As New DataSet
-        Dim schBillCost As New EquipmentServiceMain
-        Dim fnFirstField As String = schBillCost.Fn(EquipmentServiceMain.Fields.BillableDescription, False)
-        Dim fnSecondField As String = schBillCost.Fn(EquipmentServiceMain.Fields.BillableID, False)
+        Dim schBillCost As New Common.Schema.EquipmentServiceMain
+        Dim fnFirstField As String = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)
+        Dim fnSecondField As String = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)
         ' ORDER BY is appended only after the WHERE clause has been added, because the builder
         ' emits raw text in call order. It names DataVALUE, so the generated select must expose a
         ' column of that name.
@@ -502,7 +502,7 @@ Public Class VendorMediaImportTemplateColumns
 
     End Sub
 
-    Private Function GetDropdown_ForEquipmentFields_BuildTable(ByVal p_modelState As ModelState, ByVal schBillCost As EquipmentServiceMain, ByVal fnFirstField As String, ByVal fnSecondField As String, Optional ByVal OrderByClause As String = "") As DataTable
+    Private Function GetDropdown_ForEquipmentFields_BuildTable(ByVal p_modelState As ModelState, ByVal schBillCost As Common.Schema.EquipmentServiceMain, ByVal fnFirstField As String, ByVal fnSecondField As String, Optional ByVal OrderByClause As String = "") As DataTable
 
         Dim strEquipGUID As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentGUID.ToString
         Dim equipGuid As Guid = CType(p_modelState.HashTable(strEquipGUID), Guid)
@@ -514,12 +514,12 @@ Public Class VendorMediaImportTemplateColumns
         Dim cmdDrop As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daohelper, "GUID", _
                                                                 {fnFirstField, _
                                                                  fnSecondField, _
-                                                                    schBillCost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), _
-                                                                    schBillCost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeName, False)}, _
+                                                                    schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), _
+                                                                    schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeName, False)}, _
                                                                  schBillCost.TableName, True)
         Dim group As New Search.Group(Search.SearchOperator.[AND])
         ' The only condition is EquipmentGUID = equipGuid, read from the model state.
-        group.AddItemToSearch(New Item(schBillCost.Fn(EquipmentServiceMain.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
+        group.AddItemToSearch(New Item(schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         cmdDrop.AddWhereClauseFromSearchGroup(group, True)
         If OrderByClause <> String.Empty Then
             cmdDrop.AddRawSQLText(OrderByClause)
@@ -529,7 +529,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim whichChoiceFieldForExistingDropList As String
         ' The table name depends on which field leads. The description-first list is named for
         ' BillableItemGUID and the ID-first list for BillableItemTypeGUID.
-        If fnFirstField = schBillCost.Fn(EquipmentServiceMain.Fields.BillableDescription, False) Then
+        If fnFirstField = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False) Then
             whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID)
         Else
             whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemTypeGUID)

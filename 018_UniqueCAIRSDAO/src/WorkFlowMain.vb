@@ -434,7 +434,7 @@ Public Class WorkFlowMain
         ' Time frames are added in whatever order the database returns them.
         For Each dr As DataRow In dtTimeFrames.Rows
             Dim TimeFrame As New clsWorkFlowTimeFrame(CType(dr.Item(wftf.Fn(Common.Schema.WorkFlowTimeFrame.Fields.WorkFlowGUID)), Guid), _
-                CByte(dr.Item(wftf.Fn(Common.Schema.WorkFlowTimeFrame.Fields.TimeFrame))))
+                CByte(dr.Item(wftf.Fn(Common.Schema.WorkFlowTimeFrame.Fields.Time_Frame))))
             m_WorkFlow.TimeFrames.Add(TimeFrame)
         Next
     End Sub
@@ -457,7 +457,7 @@ Public Class WorkFlowMain
             For Each dr As DataRow In dtWorkCenters.Rows
                 Dim WorkCenter As New clsWorkFlowWorkCenterAssoc(m_WorkFlow.GUID, _
                 CType(dr.Item(wfwca.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID)), Guid), _
-                CByte(dr.Item(wfwca.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame))))
+                CByte(dr.Item(wfwca.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame))))
                 WorkCenter.PositionInTimeFrame = CByte(dr.Item(wfwca.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame)))
                 WorkCenter.Optional_Stop = CBool(dr.Item(wfwca.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Optional_Stop)))
                 tf.WorkCenters.Add(WorkCenter)
@@ -481,10 +481,10 @@ Public Class WorkFlowMain
                     ' time frame come from the row.
                     Dim newWorkFlowField As New clsWorkFlowField(m_WorkFlow.GUID, _
                     CType(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.WorkCenterGUID)), Guid), _
-                    CByte(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.TimeFrame))))
+                    CByte(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.Time_Frame))))
                     newWorkFlowField.Field_Name = CStr(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.Field_Name)))
                     newWorkFlowField.Table_Name = CStr(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.Table_Name)))
-                    newWorkFlowField.IsOptional = CBool(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsOptionalField)))
+                    newWorkFlowField.IsOptional = CBool(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsOptional)))
                     newWorkFlowField.Position = CInt(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.Position)))
                     newWorkFlowField.IsComponent = CBool(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsComponent)))
                     newWorkFlowField.IsDataGroup = CBool(dr.Item(wff.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsDataGroup)))
@@ -641,7 +641,7 @@ Public Class WorkFlowMain
 
         Dim dbconn As System.Data.Common.DbConnection = doHelper.DB.CreateConnection
         Dim dah As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
-        dah.AddRawSQLText("SELECT Min(" & myWFWCA.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame) & ")")
+        dah.AddRawSQLText("SELECT Min(" & myWFWCA.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame) & ")")
         dah.AddRawSQLText(" FROM " & myWFWCA.TableName)
         dah.AddRawSQLText(" WHERE " & myWFWCA.TableName & "." & myWFWCA.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID))
         dah.AddRawSQLText(" = '" & p_workFlowGUID.ToString & "'")
@@ -718,13 +718,13 @@ Public Class WorkFlowMain
         dah.AddRawSQLText(" FROM " & myWorkFlowWorkCenters.TableName)
         dah.AddRawSQLText(" WHERE " & myWorkFlowWorkCenters.TableName & "." & myWorkFlowWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID))
         dah.AddRawSQLText(" = '" & p_workFlowGUID.ToString & "' ")
-        dah.AddRawSQLText(" AND " & myWorkFlowWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame))
+        dah.AddRawSQLText(" AND " & myWorkFlowWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame))
         ' The time frame is a Byte, so the text is always a plain number from 0 to 255 with no
         ' quotes.
         dah.AddRawSQLText(" = " & CStr(p_TimeFrame))
         ' TimeFrame is fixed by the WHERE clause, so in practice rows are ordered by
         ' PositionInTimeFrame. Work centres are added to each time frame in that order.
-        dah.AddRawSQLText(" ORDER BY " & myWorkFlowWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame) _
+        dah.AddRawSQLText(" ORDER BY " & myWorkFlowWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame) _
                           & ", " & myWorkFlowWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame))
         myAdapter.SelectCommand = dah.BuildDbCommand(True)
 
@@ -880,7 +880,7 @@ Public Class WorkFlowMain
         dah.AddRawSQLText(" FROM " & myWorkFlowFields.TableName)
         dah.AddRawSQLText(" WHERE " & myWorkFlowFields.TableName & "." & myWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.WorkFlowGUID))
         dah.AddRawSQLText(" = '" & p_WorkFlowGUID.ToString & "' ")
-        dah.AddRawSQLText(" AND " & myWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.TimeFrame))
+        dah.AddRawSQLText(" AND " & myWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Time_Frame))
         dah.AddRawSQLText(" = " & CStr(p_TimeFrame))
         dah.AddRawSQLText(" AND " & myWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.WorkCenterGUID))
         dah.AddRawSQLText(" = '" & p_WorkCenterGUID.ToString & "'")
@@ -967,7 +967,7 @@ Public Class WorkFlowMain
         dah.CreateRawSQLText("INSERT INTO " & mySchemaTimeFrames.TableName & " VALUES (")
         dah.AddSQLParameter(mySchemaTimeFrames.Fn(Common.Schema.WorkFlowTimeFrame.Fields.WorkFlowGUID), p_timeFrame.WorkFlowGUID, DbType.Guid)
         dah.AddCommaToSQLText()
-        dah.AddSQLParameter(mySchemaTimeFrames.Fn(Common.Schema.WorkFlowTimeFrame.Fields.TimeFrame), p_timeFrame.Time_Frame, DbType.Byte)
+        dah.AddSQLParameter(mySchemaTimeFrames.Fn(Common.Schema.WorkFlowTimeFrame.Fields.Time_Frame), p_timeFrame.Time_Frame, DbType.Byte)
         dah.AddRawSQLText(")")
         Dim myCmd = dah.BuildDbCommand(True)
 
@@ -986,7 +986,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID))
         dah.AddCommaToSQLText()
-        dah.AddRawSQLText(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame))
+        dah.AddRawSQLText(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame))
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Optional_Stop))
         dah.AddCommaToSQLText()
@@ -997,7 +997,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID), p_workCenter.WorkCenterGUID, DbType.Guid)
         dah.AddCommaToSQLText()
-        dah.AddSQLParameter(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame), p_workCenter.Time_Frame, DbType.Byte)
+        dah.AddSQLParameter(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame), p_workCenter.Time_Frame, DbType.Byte)
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkCenters.Fn(Common.Schema.WorkFlowWorkCenterAssociation.Fields.Optional_Stop), p_workCenter.Optional_Stop, DbType.Boolean)
         dah.AddCommaToSQLText()
@@ -1028,7 +1028,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.WorkCenterGUID))
         dah.AddCommaToSQLText()
-        dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.TimeFrame))
+        dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Time_Frame))
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Field_Name))
         dah.AddCommaToSQLText()
@@ -1036,7 +1036,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Position))
         dah.AddCommaToSQLText()
-        dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsOptionalField))
+        dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsOptional))
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsComponent))
         dah.AddCommaToSQLText()
@@ -1049,7 +1049,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.WorkCenterGUID), p_WorkFlowFields.WorkCenterGUID, DbType.Guid)
         dah.AddCommaToSQLText()
-        dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.TimeFrame), p_WorkFlowFields.Time_Frame, DbType.Byte)
+        dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Time_Frame), p_WorkFlowFields.Time_Frame, DbType.Byte)
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Field_Name), p_WorkFlowFields.Field_Name, DbType.String)
         dah.AddCommaToSQLText()
@@ -1057,7 +1057,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.Position), p_WorkFlowFields.Position, DbType.Int16)
         dah.AddCommaToSQLText()
-        dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsOptionalField), p_WorkFlowFields.IsOptional, DbType.Boolean)
+        dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsOptional), p_WorkFlowFields.IsOptional, DbType.Boolean)
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkFlowFields.Fn(Common.Schema.WorkFlowFieldOld.Fields.IsComponent), p_WorkFlowFields.IsComponent, DbType.Boolean)
         dah.AddCommaToSQLText()

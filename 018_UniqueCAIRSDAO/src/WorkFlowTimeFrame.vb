@@ -41,7 +41,7 @@ Public Class WorkFlowTimeFrame
         ' Sorting by the parent workflow guid first groups the rows per workflow, and purpose
         ' then orders the time frames within one workflow.
         l_Settings.PrimarySortField = sourceSchema.Fn(Schema.WorkFlowTimeFrame.Fields.WorkFlowGuid)
-        l_Settings.SecondarySortField = sourceSchema.Fn(Schema.WorkFlowTimeFrame.Fields.TimeFramePurpose)
+        l_Settings.SecondarySortField = sourceSchema.Fn(Schema.WorkFlowTimeFrame.Fields.Time_Frame)
         Return l_Settings
     End Function
 #End Region

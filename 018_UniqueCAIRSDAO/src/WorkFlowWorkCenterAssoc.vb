@@ -38,7 +38,7 @@ Public Class WorkFlowWorkCenterAssoc
         l_Settings.ParentGuidFieldName = sourceSchema.Fn(Schema.WorkFlowWorkCenterAssociation.Fields.WorkFlowGuid)
         ' No secondary sort field is set, so rows sharing a work center keep whatever order
         ' the base gives.
-        l_Settings.PrimarySortField = sourceSchema.Fn(Schema.WorkFlowWorkCenterAssociation.Fields.WorkCenter)
+        l_Settings.PrimarySortField = sourceSchema.Fn(Schema.WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID)
         Return l_Settings
     End Function
 #End Region

@@ -40,7 +40,7 @@ Public Class WorkOrder
             .Displays.InsertUpdate = "WorkOrderMain.InsertUpdate"
             .BilledAssignmentAssocSchema = New BilledAssignmentOrderAssoc
             ' The billed-assignment display name is taken from the order Number field.
-            .BilledAssignmentPrimaryNameField = Schema.WorkOrderMain.Fields.Number.ToString
+            .BilledAssignmentPrimaryNameField = Schema.WorkOrderMain.Fields.Order_Number.ToString
         End With
         Return P
 
@@ -226,7 +226,7 @@ Public Class WorkOrder
         Dim p_circuitguid As String = p_modelState.HashTable("GUIDList").ToString
         Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim da As DbDataAdapter
-        Dim schemaFields As New Circuit
+        Dim schemaFields As New Common.Schema.Circuit
         Dim tablename As String = schemaFields.TableName
         Dim dbConnection As DbConnection = daoHelper.DB.CreateConnection
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
@@ -248,7 +248,7 @@ Public Class WorkOrder
         Dim p_accountguid As String = p_modelState.HashTable("GUIDList").ToString
         Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim da As DbDataAdapter
-        Dim schemaFields As New BillingAccount
+        Dim schemaFields As New Common.Schema.BillingAccount
         Dim tablename As String = schemaFields.TableName
         Dim dbConnection As DbConnection = daoHelper.DB.CreateConnection
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
@@ -439,7 +439,7 @@ Public Class WorkOrder
         End If
         If portalRequest <> "" Then
             If woDesc <> "" Then dac.AddRawSQLText(",")
-            dac.AddSQLExpression(schemaFields.Fn(Schema.WorkOrderMain.Fields.CreatedByPortalRequest, False), "=", portalRequest, System.Data.DbType.String)
+            dac.AddSQLExpression(schemaFields.Fn(Schema.WorkOrderMain.Fields.Portal_Request, False), "=", portalRequest, System.Data.DbType.String)
         End If
 
         dac.AddRawSQLText(" WHERE ")
@@ -559,7 +559,7 @@ Public Class WorkOrder
         DACB.AddRawSQLText("UPDATE " & wcSchema.TableName)
         ' The status enum is written as a byte, so its value must be in the range 0 to 255 or
         ' CByte throws an OverflowException.
-        DACB.AddRawSQLText(" SET " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.CurrentStatus, False) & " = " & CByte(wcStatus))
+        DACB.AddRawSQLText(" SET " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status, False) & " = " & CByte(wcStatus))
         ' An empty AttnMsg leaves the stored AttentionString as it is. This branch can set the
         ' field but never clears it.
         If AttnMsg <> "" Then
@@ -571,9 +571,9 @@ Public Class WorkOrder
         ' sentTO is either empty or a Guid.ToString value built in UpdateWorkCenters. An empty
         ' value writes NULL, which unassigns the user.
         If sentTO <> "" Then
-            DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.SentToUser, False) & " = '" & sentTO & "'")
+            DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.SentToUserGUID, False) & " = '" & sentTO & "'")
         Else
-            DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.SentToUser, False) & " = NULL")
+            DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.SentToUserGUID, False) & " = NULL")
         End If
 
 
@@ -724,12 +724,12 @@ Public Class WorkOrder
         Dim displayBuilderHlpr As New DisplayBuilderHelper
         '== need to group the search items, as an AND group
         Dim gp As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-        Dim OrderBy As String = "ORDER BY " & WorkOrderActivity.Fields.ActivityDateTime.ToString & " DESC"
+        Dim OrderBy As String = "ORDER BY " & Common.Schema.WorkOrderActivity.Fields.Activity_Date.ToString & " DESC"
 
-        gp.AddItemToSearch(New Utilities.Search.Item(WorkOrderActivity.Fields.WorkOrderID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
         ' Entries logged by the System source are excluded from the history, and the newest
         ' entries are listed first.
-        gp.AddItemToSearch(New Utilities.Search.Item(WorkOrderActivity.Fields.LogSource.ToString, "<>", WorkOrderActivity.LogSource.System, DbType.Byte, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.LogSource.ToString, "<>", Common.Schema.WorkOrderActivity.LogSource.System, DbType.Byte, ""))
 
         Dim dsHistory As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkOrderInformation.WorkOrderCautions", Me.m_UserPrivs, gp, OrderBy)
 
@@ -851,18 +851,18 @@ Public Class WorkOrder
             dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.BilledPrimaryGuid, False), BilledPrimaryGuid, DbType.Guid)
         End If
         '== if the component being inserted is a set device, add the DirectoryLine GUID
-        If componentTypeEnum = woDataComponents.componentType.SetDevices Then
+        If componentTypeEnum = woDataComponents.componentType.Set_Device Then
             If directoryLineGUID <> Guid.Empty Then
                 dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.DirectoryLineGUID, False), directoryLineGUID, DbType.Guid)
             End If
         End If
         '== for these components, add the key name as well
-        If (componentTypeEnum = woDataComponents.componentType.SetDevices AndAlso ComponentKeyName <> String.Empty) OrElse
-                (componentTypeEnum = woDataComponents.componentType.Circuits AndAlso ComponentKeyName <> String.Empty) OrElse
+        If (componentTypeEnum = woDataComponents.componentType.Set_Device AndAlso ComponentKeyName <> String.Empty) OrElse
+                (componentTypeEnum = woDataComponents.componentType.Circuit AndAlso ComponentKeyName <> String.Empty) OrElse
                 (componentTypeEnum = woDataComponents.componentType.HGs AndAlso ComponentKeyName <> String.Empty) OrElse
                 (componentTypeEnum = woDataComponents.componentType.SBCServers AndAlso ComponentKeyName <> String.Empty) OrElse
                 (componentTypeEnum = woDataComponents.componentType.VMBox AndAlso ComponentKeyName <> String.Empty) OrElse
-                (componentTypeEnum = woDataComponents.componentType.CellPhones AndAlso ComponentKeyName <> String.Empty) Then
+                (componentTypeEnum = woDataComponents.componentType.Cell_Phone AndAlso ComponentKeyName <> String.Empty) Then
             dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.KeyName, False), ComponentKeyName, DbType.String)
         End If
 
@@ -905,7 +905,7 @@ Public Class WorkOrder
         '== need to group the search items, as an AND group
         Dim gp As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         Dim OrderBy As String = "ORDER BY " & View.WorkOrderDataField.Fields.Sequence.ToString
-        gp.AddItemToSearch(New Utilities.Search.Item(View.WorkOrderDataField.Fields.WorkOrderId.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(View.WorkOrderDataField.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
 
         Dim dsDataFieldAssoc As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkOrderInformation.DataFieldView", Me.m_UserPrivs, gp, OrderBy)
 
@@ -941,7 +941,7 @@ Public Class WorkOrder
     End Sub
 
     Private Sub DoLoadCustomFields(ByVal dsWorkOrder As DataSet, daoHelper As DAOHelper, dbConnection As DbConnection)
-        Dim schemaFields As New WorkFlowCustomField
+        Dim schemaFields As New Common.Schema.WorkFlowCustomField
         Dim tablename As String = schemaFields.TableName
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
         dac.AddRawSQLText("SELECT * ")
@@ -1070,7 +1070,7 @@ Public Class WorkOrder
 
         ' isTrouble is Nothing when the value is missing or cannot be converted. If treats
         ' Nothing as False, so the caption then stays unchanged.
-        Dim isTrouble As Boolean? = ConvHelper.TryBoolean(p_modelState.HashTable(Schema.WorkOrderMain.Fields.IsTrouble.ToString))
+        Dim isTrouble As Boolean? = ConvHelper.TryBoolean(p_modelState.HashTable(Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString))
 
         If isTrouble Then
 

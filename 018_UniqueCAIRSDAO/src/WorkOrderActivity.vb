@@ -15,8 +15,8 @@ Public Class WorkOrderActivity
     Private Overloads Shared Function GetSettings() As DAOBaseHelper
         Dim help As DAOBase.DAOBaseHelper = New DAOBaseHelper("WorkOrderActivity", DAOBaseHelper.Options.ExcludeAllActions)
         help.SourceSchema = New Common.Schema.WorkOrderActivity
-        help.ParentGuidFieldName = Common.Schema.WorkOrderActivity.Fields.WorkOrderGUID.ToString
-        help.PrimarySortField = Common.Schema.WorkOrderActivity.Fields.ActivityDate.ToString
+        help.ParentGuidFieldName = Common.Schema.WorkOrderActivity.Fields.OrderGUID.ToString
+        help.PrimarySortField = Common.Schema.WorkOrderActivity.Fields.Activity_Date.ToString
         ' Inserts and updates return to the table-based list, while LIST shows the view-based
         ' list.
         help.Displays.InsertUpdate = "WorkOrderActivity.List"

@@ -15,8 +15,8 @@ Public Class WorkOrderActivityView
         help.SourceSchema = New Schema.View.WorkOrderActivityView
         ' The parent and sort field names come from the WorkOrderActivity schema, so the view
         ' must expose columns with those same names.
-        help.ParentGuidFieldName = Schema.WorkOrderActivity.Fields.WorkOrderGUID.ToString
-        help.PrimarySortField = Schema.WorkOrderActivity.Fields.ActivityDate.ToString
+        help.ParentGuidFieldName = Schema.WorkOrderActivity.Fields.OrderGUID.ToString
+        help.PrimarySortField = Schema.WorkOrderActivity.Fields.Activity_Date.ToString
         help.Displays.InsertUpdate = "WorkOrderActivity.List"
         help.Displays.List = "WorkOrderActivityView.List"
 

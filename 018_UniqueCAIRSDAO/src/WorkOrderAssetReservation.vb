@@ -20,7 +20,7 @@ Public Class WorkOrderAssetReservation
         Dim help As DAOBase.DAOBaseHelper = New DAOBaseHelper("WorkOrderAssetReservation", DAOBaseHelper.Options.ExcludeAllActions)
         help.SourceSchema = New Schema.WorkOrderAssetReservation
         help.ParentGuidFieldName = Schema.WorkOrderAssetReservation.Fields.WorkOrderGUID.ToString
-        help.PrimarySortField = Schema.WorkOrderAssetReservation.Fields.StartDate.ToString
+        help.PrimarySortField = Schema.WorkOrderAssetReservation.Fields.ReservedTime.ToString
 
         Return help
     End Function
@@ -69,7 +69,7 @@ Public Class WorkOrderAssetReservation
         cb.AddRawSQLText("SELECT * " & _
                          "FROM " & schWorkOrderAssetReservation.TableName)
         cb.AddRawSQLText(" WHERE ")
-        cb.AddRawSQLText(schWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.ItemGUID, False))
+        cb.AddRawSQLText(schWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.AssetGUID, False))
         ' Guid.ToString gives the hyphenated form, which is placed inside quotes as a literal.
         ' The condition keeps rows with this ItemGUID and excludes the requesting work order's
         ' own rows.

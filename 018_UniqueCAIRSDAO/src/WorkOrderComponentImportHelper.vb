@@ -51,7 +51,7 @@ Public Class WorkOrderComponentImportHelper 'used to process data imports of wor
             ' caption. Every other column drops "GUID" anywhere in its name before formatting,
             ' e.g. "BillingAccountGUID" becomes "BillingAccount", which is then formatted for
             ' display.
-            If col_name = schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderComponentGUID) Then
+            If col_name = schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.GUID) Then
             ElseIf col_name = schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.SubscriberGUID) Then
                 col.Caption = "Subscriber First Name"
             Else
@@ -88,7 +88,7 @@ Public Class WorkOrderComponentImportHelper 'used to process data imports of wor
 
         Dim schWorkOrderComponent As New ImportExternalDataViews.WorkOrderComponent
 
-        m_ordinal_GUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderComponentGUID)).Ordinal
+        m_ordinal_GUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.GUID)).Ordinal
         m_ordinal_WorkOrderGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID)).Ordinal
         m_ordinal_SetMainGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.SetMainGUID)).Ordinal
         m_ordinal_SetNumber = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.SetNumber)).Ordinal

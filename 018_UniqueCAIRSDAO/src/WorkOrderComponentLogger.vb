@@ -153,28 +153,28 @@ Public Class WorkOrderComponentLogger
             Case "BillingAccount", "Account"
                 componentRecordType = woDataComponents.componentType.Account
             Case "ConfiguredSetDevice", "SetManagement", "MultilineHuntGroupManagment", "SpeedDialGroupManagement", "SetDevice", "SetMain"
-                componentRecordType = woDataComponents.componentType.ConfiguredSetDevice
+                componentRecordType = woDataComponents.componentType.Set_Device
                 ' Only set-device keys carry an alternate GUID, taken from the newest earlier
                 ' log row for the same order and record.
                 altGuid = LogWorkOrderComponentActivity_GetAltGUID(p_workOrderGUID, recGUID)
             Case "CellPhone", "Cell Phone", "Cell Phones", "CellPhones"
-                componentRecordType = woDataComponents.componentType.CellPhone
+                componentRecordType = woDataComponents.componentType.Cell_Phone
             Case "GeneralTask"
-                componentRecordType = woDataComponents.componentType.GeneralTask
+                componentRecordType = woDataComponents.componentType.General
             Case "AuthorizationCodes"
-                componentRecordType = woDataComponents.componentType.AuthorizationCode
+                componentRecordType = woDataComponents.componentType.Auth_Code
             Case "LandRadio"
-                componentRecordType = woDataComponents.componentType.Landradio
+                componentRecordType = woDataComponents.componentType.Land_Radio
             Case "CiscoPhone"
-                componentRecordType = woDataComponents.componentType.CiscoPhone
+                componentRecordType = woDataComponents.componentType.CiscoSet
             Case "AS5300Phone"
-                componentRecordType = woDataComponents.componentType.AS5300Phone
+                componentRecordType = woDataComponents.componentType.AS5300Set
             Case "Hardware"
                 componentRecordType = woDataComponents.componentType.Hardware
             Case "StandardSetDevice"
-                componentRecordType = woDataComponents.componentType.StandardSetDevice
+                componentRecordType = woDataComponents.componentType.Standard_Set_Device
             Case "BulkImportProject"
-                componentRecordType = woDataComponents.componentType.BulkImportProject
+                componentRecordType = woDataComponents.componentType.Bulk_Import_Project
             Case Else
                 Return False
         End Select
@@ -206,7 +206,7 @@ Public Class WorkOrderComponentLogger
 
         'If >1, do not add component name or other records
         If componentRecordType > 1 AndAlso
-            componentRecordType <> woDataComponents.componentType.CellPhone Then
+            componentRecordType <> woDataComponents.componentType.Cell_Phone Then
 
         Else
             ' The component name comes from fixed column positions in the first row of the
@@ -218,7 +218,7 @@ Public Class WorkOrderComponentLogger
             Dim row As DataRow = data.Rows(0)
 
             Select Case componentRecordType
-                Case woDataComponents.componentType.ConfiguredSetDevice
+                Case woDataComponents.componentType.Set_Device
                     If altGuid <> Guid.Empty Then b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.AltRelatedRecordGuid), altGuid, DbType.Guid)
                     Dim componentName As String = row(5).ToString
                     b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentName), componentName, DbType.String)
@@ -228,7 +228,7 @@ Public Class WorkOrderComponentLogger
 
                     b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentName), componentName, DbType.String)
 
-                Case woDataComponents.componentType.CellPhone
+                Case woDataComponents.componentType.Cell_Phone
                     Dim componentName As String = row(1).ToString
 
                     b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentName), componentName, DbType.String)

@@ -18,11 +18,11 @@ Public Class WorkOrderLogTime
     Dim daoSettings As New DAOBaseHelper(m_actionClass, "WorkOrderLogTime")
     daoSettings.SourceSchema = New CAIRS.Common.Schema.WorkOrderLogTime
     ' Links each log time record to its parent work order through Work_Order_Guid.
-    daoSettings.ParentGuidFieldName = CAIRS.Common.Schema.WorkOrderLogTime.Fields.Work_Order_Guid.ToString
+    daoSettings.ParentGuidFieldName = CAIRS.Common.Schema.WorkOrderLogTime.Fields.WorkOrderGUID.ToString
     ' Lists are ordered by End_Time.
-    daoSettings.PrimarySortField = CAIRS.Common.Schema.WorkOrderLogTime.Fields.End_Time.ToString
-    daoSettings.Displays.InsertUpdate = m_actionClass.DisplayHideSimpleCRUD
-    daoSettings.Displays.List = m_actionClass.DisplayList
+    daoSettings.PrimarySortField = CAIRS.Common.Schema.WorkOrderLogTime.Fields.Date_Added.ToString
+    daoSettings.Displays.InsertUpdate = Common.Display.Keys.WorkOrderLogTime.InsertUpdate
+    daoSettings.Displays.ListClass = m_actionClass.DisplayList
 
     Return daoSettings
   End Function
@@ -69,7 +69,7 @@ Public Class WorkOrderLogTime
     Dim workorderlogtime As New CAIRS.Common.Schema.WorkOrderLogTime
 
 
-    Dim group As New Group(SearchOperator.enumOperator.And)
+    Dim group As New Group(SearchOperator.[AND])
 
     ' The work order guid is read from the model state's hash table under WORK_ORDER_GUID, the
     ' key imported from WorkOrder.
@@ -77,8 +77,8 @@ Public Class WorkOrderLogTime
 
 
     ' This single equality item on Work_Order_Guid is the only condition in the And group.
-    group.AddItemToSearch(New Item(workorderlogtime.Fn(CAIRS.Common.Schema.WorkOrderLogTime.Fields.Work_Order_Guid, True), _
-                                   SearchOperator.EQUALS_OPERATOR, workorderguid, DbType.Guid, "", Nothing))
+    group.AddItemToSearch(New Item(workorderlogtime.Fn(CAIRS.Common.Schema.WorkOrderLogTime.Fields.WorkOrderGUID, True), _
+                                   "=", workorderguid, DbType.Guid, "", Nothing))
 
     ' This overload applies the group, so only rows of that work order are returned.
     DoList(p_modelState, group)

@@ -101,7 +101,7 @@ Partial Public Class WorkOrderMain
         Select Case objOrder.CurrentStatus
             Case Common.Schema.WorkOrderMain.CurrentStatus.Invoiced, Common.Schema.WorkOrderMain.CurrentStatus.Closed
                 Throw New ApplicationException("The order, " & objOrder.OrderNumber & ", is already closed and cannot be updated.")
-            Case Common.Schema.WorkOrderMain.CurrentStatus.Cancelled
+            Case DTO.Table.WorkOrderMain.CurrentStatus.Cancelled
                 Throw New ApplicationException("The order, " & objOrder.OrderNumber & ", is already cancelled and cannot be updated.")
         End Select
     End Sub
@@ -190,16 +190,16 @@ Partial Public Class WorkOrderMain
     End Sub
 
     Private Sub DoTroubleSummaryList(ByVal p_modelState As ModelState)
-        Dim searchGroup As New Utilities.Search.Group(SearchOperator.AndOp)
+        Dim searchGroup As New Utilities.Search.Group(SearchOperator.[AND])
         Dim vwWorkOrder As New View.WorkOrderListView
         Dim boolIsTrouble As Boolean = True
 
         m_settings.Displays.List = "WorkOrderMain.List"
         ' The three conditions are ANDed: status is not Closed, status is not Cancelled, and
         ' the order is flagged as trouble.
-        searchGroup.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.CurrentStatus), "<>", Common.Schema.WorkOrderMain.CurrentStatus.Closed, DbType.Int32, "", SimpleSqlFunctionType.None))
-        searchGroup.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.CurrentStatus), "<>", Common.Schema.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
-        searchGroup.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.IsTrouble), "=", boolIsTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
+        searchGroup.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.Current_Status), "<>", Common.Schema.WorkOrderMain.CurrentStatus.Closed, DbType.Int32, "", SimpleSqlFunctionType.None))
+        searchGroup.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.Current_Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
+        searchGroup.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.IsTroubleTicket), "=", boolIsTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
         ' The filter reaches the base list through the model state, so it must be stored
         ' before MyBase.DoSummaryList runs.
@@ -211,7 +211,7 @@ Partial Public Class WorkOrderMain
         Dim theDataTable As DataTable = theDataSet.Tables(0)
 
         ' Dropdowns are built only when the result table carries the CurrentStatus column.
-        If theDataTable.Columns.Contains(vwWorkOrder.Fn(View.WorkOrderListView.Fields.CurrentStatus)) Then
+        If theDataTable.Columns.Contains(vwWorkOrder.Fn(View.WorkOrderListView.Fields.Current_Status)) Then
             Dim objDropDowns As New DropDowns(theDataSet, theDataTable, m_UserPrivs, p_modelState)
             objDropDowns.BuildDropDown(String.Empty, vwWorkOrder, Nothing, Nothing, p_modelState, Nothing, False)
         End If
@@ -222,14 +222,14 @@ Partial Public Class WorkOrderMain
         Dim vwWo As New View.WorkOrderListViewExpanded
         Dim displayKey As String = "WorkOrderMain.List.ByWorkCenter"
 
-        Dim grpSearch As New Search.Group(SearchOperator.AndOp)
+        Dim grpSearch As New Search.Group(SearchOperator.[AND])
         ' An incoming filter is kept and nested inside the new group, so it is ANDed with the
         ' user's work centre restriction and the Open status.
         If p_modelState.HashTable.Contains("SearchController_SearchGroup") Then
             grpSearch.AddGroupToSearch(p_modelState.HashTable.Item("SearchController_SearchGroup"))
         End If
-        grpSearch.AddGroupToSearch(m_UserPrivs.BuildWorkCenterSearch(vwWo.Fn(View.WorkOrderListViewExpanded.Fields.CurrentWorkcenterGUID)))
-        grpSearch.AddItemToSearch(New Search.Item(WorkOrderListViewExpanded.Fields.CurrentStatus.ToString(), "=", Common.Schema.WorkOrderMain.CurrentStatus.Open, DbType.Byte, "", SimpleSqlFunctionType.None))
+        grpSearch.AddGroupToSearch(m_UserPrivs.BuildWorkCenterSearch(vwWo.Fn(View.WorkOrderListViewExpanded.Fields.WorkCenterGUID)))
+        grpSearch.AddItemToSearch(New Search.Item(WorkOrderListViewExpanded.Fields.Current_Status.ToString(), "=", Common.Schema.WorkOrderMain.CurrentStatus.Open, DbType.Byte, "", SimpleSqlFunctionType.None))
         p_modelState.HashTable.Item("SearchController_SearchGroup") = grpSearch
         MyBase.DoSummaryList(p_modelState, displayKey)
 
@@ -239,14 +239,14 @@ Partial Public Class WorkOrderMain
     'Note: ideally, this method would have been refactored into two methods
 
     Private Sub Do_MyCreatedOrdersOrTroublesSummary(ByVal p_modelState As ModelState, ByVal isTrouble As Boolean)
-        Dim grpSearch As New Search.Group(SearchOperator.AndOp)
+        Dim grpSearch As New Search.Group(SearchOperator.[AND])
         Dim vwWO As New View.WorkOrderListView
         Dim displayKey As String = "WorkOrderMain.List.ByWorkCenter"
 
         '-- Bugz 6146: Order does not appear in Created by Me folder 
-        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.CurrentStatus), "=", Common.Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
-        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.IsTrouble), "=", isTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
-        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.CreateByGUID), "=", m_UserPrivs.UserGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
+        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.Current_Status), "=", Common.Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
+        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
+        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.Created_by_User_GUID), "=", m_UserPrivs.UserGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
 
         ' Replaces any filter already stored under this key. Unlike the work centre list, this
         ' list ignores incoming search criteria.
@@ -276,12 +276,12 @@ Partial Public Class WorkOrderMain
     End Sub
 
     Private Sub Do_HoldListSummary(ByVal p_modelState As ModelState, ByVal isTrouble As Boolean)
-        Dim grpSearch As New Search.Group(SearchOperator.AndOp)
+        Dim grpSearch As New Search.Group(SearchOperator.[AND])
         Dim vwWO As New View.WorkOrderListView
 
 
-        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.CurrentStatus), "=", Common.Schema.WorkOrderMain.CurrentStatus.Hold, DbType.Int32, "", SimpleSqlFunctionType.None))
-        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.IsTrouble), "=", isTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
+        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.Current_Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.OnHold, DbType.Int32, "", SimpleSqlFunctionType.None))
+        grpSearch.AddItemToSearch(New Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
         p_modelState.HashTable.Item("SearchController_SearchGroup") = grpSearch
         ' MyBase skips this class's DoSummaryList override, so the open, non-trouble filter
         ' there is not added on top of the hold filter.
@@ -297,7 +297,7 @@ Partial Public Class WorkOrderMain
         Dim theDataSet As DataSet = p_modelState.HashTable.Item("DataSet")
         Dim theDataTable As DataTable = theDataSet.Tables(0)
 
-        If theDataTable.Columns.Contains(vwWO.Fn(View.WorkOrderListView.Fields.CurrentStatus)) Then
+        If theDataTable.Columns.Contains(vwWO.Fn(View.WorkOrderListView.Fields.Current_Status)) Then
 
 
             Dim objDropDowns As New DropDowns(theDataSet, theDataTable, m_UserPrivs, p_modelState)
@@ -314,16 +314,16 @@ Partial Public Class WorkOrderMain
     ''' </summary>
     Protected Overrides Sub DoSummaryList(ByVal p_modelState As ModelState)
         'bug 5842 . only show open , in prog , new , onhold
-        Dim grpOpenStatuses As New Utilities.Search.Group(SearchOperator.AndOp)
+        Dim grpOpenStatuses As New Utilities.Search.Group(SearchOperator.[AND])
         Dim vwWorkOrder As New View.WorkOrderListView
         Dim boolIsTrouble As Boolean = False
 
         ' Overwrites the shared display key. Later code that reads m_settings.Displays.List
         ' sees this value.
         m_settings.Displays.List = "WorkOrderMain.List"
-        grpOpenStatuses.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.CurrentStatus), "<>", Common.Schema.WorkOrderMain.CurrentStatus.Closed, DbType.Int32, "", SimpleSqlFunctionType.None))
-        grpOpenStatuses.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.CurrentStatus), "<>", Common.Schema.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
-        grpOpenStatuses.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.IsTrouble), "=", boolIsTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
+        grpOpenStatuses.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.Current_Status), "<>", Common.Schema.WorkOrderMain.CurrentStatus.Closed, DbType.Int32, "", SimpleSqlFunctionType.None))
+        grpOpenStatuses.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.Current_Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
+        grpOpenStatuses.AddItemToSearch(New Utilities.Search.Item(vwWorkOrder.Fn(View.WorkOrderListView.Fields.IsTroubleTicket), "=", boolIsTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
         p_modelState.HashTable.Item("SearchController_SearchGroup") = grpOpenStatuses
         MyBase.DoSummaryList(p_modelState, m_settings.Displays.List)
@@ -331,7 +331,7 @@ Partial Public Class WorkOrderMain
         Dim theDataSet As DataSet = p_modelState.HashTable.Item("DataSet")
         Dim theDataTable As DataTable = theDataSet.Tables(0)
 
-        If theDataTable.Columns.Contains(vwWorkOrder.Fn(View.WorkOrderListView.Fields.CurrentStatus)) Then
+        If theDataTable.Columns.Contains(vwWorkOrder.Fn(View.WorkOrderListView.Fields.Current_Status)) Then
             Dim objDropDowns As New DropDowns(theDataSet, theDataTable, m_UserPrivs, p_modelState)
             objDropDowns.BuildDropDown(String.Empty, vwWorkOrder, Nothing, Nothing, p_modelState, Nothing, False)
         End If
@@ -340,16 +340,16 @@ Partial Public Class WorkOrderMain
     Private Sub DoSummaryHistoryList(ByVal p_modelState As ModelState, Optional ByVal isTrouble As Boolean = False)
         ' This group is ORed so that either Closed or Cancelled matches. It is then ANDed with
         ' the trouble flag below, giving (Closed OR Cancelled) AND IsTrouble = isTrouble.
-        Dim grpClosedStatuses As New Utilities.Search.Group(SearchOperator.OrOp)
-        Dim grpClosedStatusesAndTroubles As New Utilities.Search.Group(SearchOperator.AndOp)
+        Dim grpClosedStatuses As New Utilities.Search.Group(SearchOperator.[OR])
+        Dim grpClosedStatusesAndTroubles As New Utilities.Search.Group(SearchOperator.[AND])
         Dim vwWO As New View.WorkOrderListView
 
         m_settings.Displays.List = "WorkOrderMain.List.History"
 
-        grpClosedStatuses.AddItemToSearch(New Utilities.Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.CurrentStatus), "=", Common.Schema.WorkOrderMain.CurrentStatus.Closed, DbType.Int32, "", SimpleSqlFunctionType.None))
-        grpClosedStatuses.AddItemToSearch(New Utilities.Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.CurrentStatus), "=", Common.Schema.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
+        grpClosedStatuses.AddItemToSearch(New Utilities.Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.Current_Status), "=", Common.Schema.WorkOrderMain.CurrentStatus.Closed, DbType.Int32, "", SimpleSqlFunctionType.None))
+        grpClosedStatuses.AddItemToSearch(New Utilities.Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.Current_Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
 
-        grpClosedStatusesAndTroubles.AddItemToSearch(New Utilities.Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.IsTrouble), "=", isTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
+        grpClosedStatusesAndTroubles.AddItemToSearch(New Utilities.Search.Item(vwWO.Fn(View.WorkOrderListView.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean, "", SimpleSqlFunctionType.None))
         grpClosedStatusesAndTroubles.AddGroupToSearch(grpClosedStatuses)
 
         p_modelState.HashTable.Item("SearchController_SearchGroup") = grpClosedStatusesAndTroubles
@@ -357,7 +357,7 @@ Partial Public Class WorkOrderMain
 
         Dim theDataSet As DataSet = p_modelState.HashTable.Item("DataSet")
         Dim theDataTable As DataTable = theDataSet.Tables(0)
-        If theDataTable.Columns.Contains(vwWO.Fn(View.WorkOrderListView.Fields.CurrentStatus)) Then
+        If theDataTable.Columns.Contains(vwWO.Fn(View.WorkOrderListView.Fields.Current_Status)) Then
             Dim objDropDowns As New DropDowns(theDataSet, theDataTable, m_UserPrivs, p_modelState)
             objDropDowns.BuildDropDown(String.Empty, vwWO, Nothing, Nothing, p_modelState, Nothing, False)
         End If

@@ -48,11 +48,11 @@ Partial Public Class WorkOrderMain
 				Return Guid.Empty
 			Case componentType.SetReactivateAssoc
 				Return Guid.Empty
-			Case componentType.HardwareAssoc
+			Case componentType.Hardware
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentHardwareAssoc)
-			Case componentType.StandardSetDeviceAssoc
+			Case componentType.Standard_Set_Device
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentStandardSetDeviceAssoc)
-			Case componentType.BulkImportProjectAssoc
+			Case componentType.Bulk_Import_Project
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentBulkImportProjectAssoc)
 
 			' Debug.Assert only stops debug builds; release builds return Guid.Empty for an
@@ -127,10 +127,10 @@ Partial Public Class WorkOrderMain
 		Dim number As String
 		Dim parseOrder As Boolean = False
 		' Trouble ticket is the default number type when the model state does not name one.
-		Dim AutoNumberType As Unique.DTO.Table.AutoNumberSchema.Component = Unique.DTO.Table.AutoNumberSchema.Component.TroubleTicket
+		Dim AutoNumberType As Unique.DTO.Table.AutoNumberSchema.Component = Unique.DTO.Table.AutoNumberSchema.Component.Trouble_Ticket
 
-		If p_modelState.HashTable.Contains(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.AutoNumberType.ToString()) Then
-			AutoNumberType = CType(p_modelState.HashTable(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.AutoNumberType.ToString()), Unique.DTO.Table.AutoNumberSchema.Component)
+		If p_modelState.HashTable.Contains(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.Component.ToString()) Then
+			AutoNumberType = CType(p_modelState.HashTable(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.Component.ToString()), Unique.DTO.Table.AutoNumberSchema.Component)
 		End If
 		If p_modelState.HashTable.Contains(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.Prefix.ToString()) Then
 			PreFix = CType(p_modelState.HashTable(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.Prefix.ToString()), String)
@@ -145,7 +145,7 @@ Partial Public Class WorkOrderMain
 		' replaced.
 		number = CreateAutomaticOrderNumber(AutoNumberType, OrgGUID, PreFix, parseOrder)
 
-		orderDr(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.OrderNumber, False)) = number
+		orderDr(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.Order_Number, False)) = number
 
 
 		' Validate if NPA or NXX has to be obtained from db
@@ -255,7 +255,7 @@ Partial Public Class WorkOrderMain
 		Dim displayHelper As DisplayBuilderHelper = New DisplayBuilderHelper()
 		Dim orderDs As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
 		' There is no point continuing without a first row; every later step reads Rows(0).
-		If Not IsDatasetWithRows(orderDs) Then
+		If Not Utilities.ADOMod.IsDatasetWithRows(orderDs) Then
 			Throw New ApplicationException("Expected data to add was not sent to the server.  Unable to create new order/trouble.")
 		End If
 
@@ -334,7 +334,7 @@ Partial Public Class WorkOrderMain
 	End Sub
 
 	Private Sub DoInsert_ManageOrderNumber(ByVal p_modelState As Utilities.ModelState, drWorkOrder As DataRow, schWorkOrder As Common.Schema.WorkOrderMain, dtoGeneralOrder As DTO.Table.WorkProject.DTOBasic)
-		Dim fldOrderNumber As String = schWorkOrder.Fn(Common.Schema.WorkOrderMain.Fields.OrderNumber, False)
+		Dim fldOrderNumber As String = schWorkOrder.Fn(Common.Schema.WorkOrderMain.Fields.Order_Number, False)
 
 		' Block checks the field for automatic to possibly generate a number
 		If dtoGeneralOrder Is Nothing Then
@@ -356,8 +356,8 @@ Partial Public Class WorkOrderMain
 
 					If String.IsNullOrEmpty(newOrderNumber) Then
 						' possibly set a different type (necessary when there are two order types)
-						If (p_modelState.HashTable.Contains(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.AutoNumberType.ToString())) Then
-							parseArgs.AutoNumberType = CType(p_modelState.HashTable(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.AutoNumberType.ToString()), Unique.DTO.Table.AutoNumberSchema.Component)
+						If (p_modelState.HashTable.Contains(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.Component.ToString())) Then
+							parseArgs.AutoNumberType = CType(p_modelState.HashTable(Unique.CAIRS.Common.Schema.AutoNumberSchema.Fields.Component.ToString()), Unique.DTO.Table.AutoNumberSchema.Component)
 						End If
 					End If
 				End Using
@@ -378,12 +378,12 @@ Partial Public Class WorkOrderMain
 
 	Private Function GetOrderComponentType(drWorkOrder As DataRow, schWorkOrder As Common.Schema.WorkOrderMain) As Unique.DTO.Table.AutoNumberSchema.Component
 		' Handle trouble tickets
-		If CBool(drWorkOrder(Common.Schema.WorkOrderMain.Fields.IsTroubleTicketMode.ToString())) Then
-			Return DTO.Table.AutoNumberSchema.Component.TroubleTicket
+		If CBool(drWorkOrder(Common.Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString())) Then
+			Return DTO.Table.AutoNumberSchema.Component.Trouble_Ticket
 		End If
 
 		' Default to order number
-		Return DTO.Table.AutoNumberSchema.Component.Order
+		Return DTO.Table.AutoNumberSchema.Component.Work_Order
 
 	End Function
 #End Region
@@ -550,7 +550,7 @@ Partial Public Class WorkOrderMain
 		builder.AddRawSQLText("UPDATE ")
 		builder.AddRawSQLText(schWOM.TableName)
 		builder.AddRawSQLText(" SET ")
-		builder.AddSQLExpression(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.PortalRequest, False), "=", portalRequest, DbType.String)
+		builder.AddSQLExpression(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.Portal_Request, False), "=", portalRequest, DbType.String)
 		builder.AddRawSQLText(" WHERE ")
 		builder.AddSQLExpression(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.GUID, False), "=", guidWorkOrder, DbType.Guid)
 		cmd = builder.BuildDbCommand(True)

@@ -38,15 +38,15 @@ Partial Public Class WorkOrderMain
         ' AcceptChanges ran after the edit, original equals current and no activity is logged.
         Dim origDescription As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Description), DataRowVersion.Original).ToString
 
-        Dim woDueDate As Date? = ConvHelper.TryDate(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.WO_DueDate)))
-        Dim origWoDueDate As Date? = ConvHelper.TryDate(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.WO_DueDate), DataRowVersion.Original))
+        Dim woDueDate As Date? = ConvHelper.TryDate(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Due_Date)))
+        Dim origWoDueDate As Date? = ConvHelper.TryDate(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Due_Date), DataRowVersion.Original))
 
 
         Dim mainPhone As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.MainPhone)).ToString
         Dim projID As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.CustomerWorkOrderCode)).ToString
         Dim nsdc As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.NSDC)).ToString
         ' CBool throws on a DBNull IsTrouble, so the row must carry a value.
-        Dim isTrouble As Boolean = CBool(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTrouble)))
+        Dim isTrouble As Boolean = CBool(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket)))
 
 
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
@@ -59,7 +59,7 @@ Partial Public Class WorkOrderMain
         ' The due date is in the SET list only when the original row held one. The trailing
         ' comma is needed because the MainPhone and later assignments always follow.
         If origWoDueDate.HasValue Then
-            commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.WO_DueDate), "=", woDueDate, DbType.Date)
+            commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Due_Date), "=", woDueDate, DbType.Date)
             commandBuilder.AddRawSQLText(", ")
         End If
 
@@ -71,7 +71,7 @@ Partial Public Class WorkOrderMain
         commandBuilder.AddRawSQLText(", ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.NSDC), "=", nsdc, DbType.String)
         commandBuilder.AddRawSQLText(", ")
-        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTrouble), "=", isTrouble, DbType.Boolean)
+        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean)
         commandBuilder.AddRawSQLText(" WHERE ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.BaseID), "=", woGuid, DbType.Guid)
 
@@ -201,7 +201,7 @@ Partial Public Class WorkOrderMain
     ''' <param name="IsTrouble"></param>
     ''' <remarks></remarks>
     Private Sub DoListByStatus(ByVal p_modelState As ModelState, ByVal whichStatus As Schema.WorkOrderMain.CurrentStatus, Optional ByVal IsTrouble As Boolean = False)
-        Dim group_v As New Group(SearchOperator.OpAnd)
+        Dim group_v As New Group(SearchOperator.[AND])
         Dim tableExp As New Schema.View.WorkOrderListView
         Dim tableCircuit As New Schema.View.WorkOrderListViewWithCircuit
 
@@ -224,17 +224,17 @@ Partial Public Class WorkOrderMain
         ' Open here means any status other than Cancel and Complete, so InProcess orders also
         ' appear in the open list.
         If whichStatus = Schema.WorkOrderMain.CurrentStatus.Open Then 'include all to display
-            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "<>", Schema.WorkOrderMain.CurrentStatus.Cancel, DbType.Byte))
-            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "<>", Schema.WorkOrderMain.CurrentStatus.Complete, DbType.Byte))
+            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Byte))
+            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Byte))
         Else
             group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "=", whichStatus, DbType.Byte))
         End If
 
         ' The trouble flag is always filtered, so with the default False trouble tickets are
         ' left out of every status.
-        group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.IsTrouble), "=", IsTrouble, DbType.Boolean))
+        group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.IsTroubleTicket), "=", IsTrouble, DbType.Boolean))
 
-        Dim searchGroup As New Group(SearchOperator.OpAnd)
+        Dim searchGroup As New Group(SearchOperator.[AND])
         searchGroup.AddGroupToSearch(group_v)
 
         Dim groupBySearch As Group = DoList_GetGroupBySearch(p_modelState)
@@ -334,7 +334,7 @@ Partial Public Class WorkOrderMain
         End Select
 
         Dim orderByClause As String
-        Dim searchGroup As New Group(SearchOperator.OpAnd)
+        Dim searchGroup As New Group(SearchOperator.[AND])
         Dim tableExp As New Schema.View.WorkOrderListViewExpanded
         Dim group_closed As Group
         ' This method resets the display to the history default on each call, before applying
@@ -349,14 +349,14 @@ Partial Public Class WorkOrderMain
 
         ' Cancel and Complete are ORed inside their own group. That group is then ANDed with
         ' the trouble flag and any group-by search, so only closed orders are listed.
-        group_closed = New Group(SearchOperator.OpOr)
-        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Status), "=", Schema.WorkOrderMain.CurrentStatus.Cancel, DbType.Int32))
-        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Status), "=", Schema.WorkOrderMain.CurrentStatus.Complete, DbType.Int32))
+        group_closed = New Group(SearchOperator.[OR])
+        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32))
+        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Int32))
 
-        Dim group_notTrouble As New Group(SearchOperator.OpAnd)
+        Dim group_notTrouble As New Group(SearchOperator.[AND])
         ' The filter matches the IsTrouble argument, so passing True lists closed trouble
         ' tickets.
-        group_notTrouble.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.IsTrouble), "=", IsTrouble, DbType.Boolean))
+        group_notTrouble.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.IsTroubleTicket), "=", IsTrouble, DbType.Boolean))
 
         searchGroup.AddGroupToSearch(group_closed)
         searchGroup.AddGroupToSearch(group_notTrouble)
@@ -396,8 +396,8 @@ Partial Public Class WorkOrderMain
         ' Every condition added to this group is ANDed: the user's work centers, any group-by
         ' search, and a Status exactly equal to Open. Orders in process are left out here,
         ' unlike the open list of DoListByStatus.
-        Dim searchGroup As New Group(SearchOperator.OpAnd)
-        searchGroup.AddGroupToSearch(m_UserPrivs.BuildWorkCenterSearch(tableExp.Fn(View.WorkOrderListViewExpanded.Fields.WorkCenterID)))
+        Dim searchGroup As New Group(SearchOperator.[AND])
+        searchGroup.AddGroupToSearch(m_UserPrivs.BuildWorkCenterSearch(tableExp.Fn(View.WorkOrderListViewExpanded.Fields.WorkCenterGUID)))
 
         Dim groupBySearch As Group = DoList_GetGroupBySearch(p_modelState)
 
@@ -418,8 +418,8 @@ Partial Public Class WorkOrderMain
 
 
     Private Sub Do_MyCreatedOrdersTroublesList(ByVal p_modelState As ModelState, Optional ByVal IsTrouble As Boolean = False)
-        Dim group_v As New Group(SearchOperator.OpOr)
-        Dim group_By As New Group(SearchOperator.OpAnd)
+        Dim group_v As New Group(SearchOperator.[OR])
+        Dim group_By As New Group(SearchOperator.[AND])
         Dim tableExp As New Schema.View.WorkOrderListView
         'Return orders created from TT
         Dim display As String = "WorkOrderMain.List.ByWorkCenter"
@@ -451,7 +451,7 @@ Partial Public Class WorkOrderMain
         End If
 
         group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32))
-        group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.IsTrouble), "=", IsTrouble, DbType.Boolean))
+        group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.IsTroubleTicket), "=", IsTrouble, DbType.Boolean))
         ' Only open orders whose WarnOnCreateByWorkCenterGUID equals the user's GUID are
         ' listed.
         group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.WarnOnCreateByWorkCenterGUID), "=", m_UserPrivs.UserGUID, DbType.Guid))

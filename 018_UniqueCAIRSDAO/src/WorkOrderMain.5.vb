@@ -25,7 +25,7 @@ Partial Public Class WorkOrderMain
     ''' </summary>
     Private Function DoMyOrderTroubleList_GetStandardSearch(ByVal schWorkOrderView As WorkOrderListView, ByVal isTrouble As Boolean) As Search.Group
         Dim groLevel1 As New Search.Group(Search.SearchOperator.AND)
-        groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.CurrentStatus), _
+        groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.Current_Status), _
                     "=", Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32))
         groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.AssignedRole), _
                         "=", m_UserPrivs.UserGUID, DbType.Guid))
@@ -131,7 +131,7 @@ Partial Public Class WorkOrderMain
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SiteLocationGUID)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SiteLocationGUID))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SchedulingOptions)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SchedulingOptions))
-            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.CurrentStatus)) = cs
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status)) = cs
             'Citation 18600 - make sure NecessaryForClosure populated
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.NecessaryForClosure)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure))
             'Start Citation 9901
@@ -167,7 +167,7 @@ Partial Public Class WorkOrderMain
         builder.AddRawSQLText("SELECT " & schWorkOrderField.TableName & ".* ")
         builder.AddRawSQLText(" FROM " & schWorkOrderField.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID), "=", _
+        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID), "=", _
                            workOrderGUID, DbType.Guid)
 
 
@@ -189,16 +189,16 @@ Partial Public Class WorkOrderMain
             blnHasResolution = False
             ' This is a DataTable.Select filter, not SQL. Doubling quotes keeps a literal
             ' intact, so Tech's Note becomes 'Tech''s Note'.
-            Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID) & " ='" & workOrderGUID.ToString() & "' "
+            Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID) & " ='" & workOrderGUID.ToString() & "' "
             whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup) & " ='" & strFieldGroup.ToString() & "' "
-            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldName) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
+            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
             'Citation 16771
             If ds.Tables(0).Select(whereclause).Length = 0 Then
                 Dim newDR As DataRow
                 newDR = ds.Tables(0).NewRow
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID)) = workOrderGUID
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID)) = workOrderGUID
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup)) = strFieldGroup
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldName)) = strFieldName
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name)) = strFieldName
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Required)) = blnRequired
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.HasResolutionInfo)) = blnHasResolution
 
@@ -219,16 +219,16 @@ Partial Public Class WorkOrderMain
             ' Components always carry resolution info and custom fields never do, whatever the
             ' workflow says.
             blnHasResolution = True
-            Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID) & " ='" & workOrderGUID.ToString() & "' "
+            Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID) & " ='" & workOrderGUID.ToString() & "' "
             whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup) & " ='" & strFieldGroup.ToString() & "' "
-            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldName) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
+            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
             'Citation 16771
             If ds.Tables(0).Select(whereclause).Length = 0 Then
                 Dim newDR As DataRow
                 newDR = ds.Tables(0).NewRow
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID)) = workOrderGUID
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID)) = workOrderGUID
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup)) = strFieldGroup
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldName)) = strFieldName
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name)) = strFieldName
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Required)) = blnRequired
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.HasResolutionInfo)) = blnHasResolution
 
@@ -258,7 +258,7 @@ Partial Public Class WorkOrderMain
         builder.AddRawSQLText("SELECT " & schWorkOrderField.TableName & ".* ")
         builder.AddRawSQLText(" FROM " & schWorkOrderField.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID), "=", _
+        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID), "=", _
                            workOrderGUID, DbType.Guid)
 
 
@@ -272,21 +272,21 @@ Partial Public Class WorkOrderMain
             Dim blnRequired As Boolean
             Dim blnHasResolution As Boolean
             strFieldGroup = drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.FieldGroup)).ToString()
-            strFieldName = drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.FieldName)).ToString()
+            strFieldName = drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Field_Name)).ToString()
             blnRequired = CBool(drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Required)))
             blnHasResolution = CBool(drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.HasResolutionInfo)))
 
-            Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID) & " ='" & workOrderGUID.ToString() & "' "
+            Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID) & " ='" & workOrderGUID.ToString() & "' "
             ' Here the group comes from data and not a fixed literal, so it is escaped too.
             whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup) & " ='" & strFieldGroup.ToString().Replace("'", "''") & "' "
-            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldName) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
+            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
             'Citation 16771
             If ds.Tables(0).Select(whereclause).Length = 0 Then
                 Dim newDR As DataRow
                 newDR = ds.Tables(0).NewRow
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID)) = workOrderGUID
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID)) = workOrderGUID
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup)) = strFieldGroup
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldName)) = strFieldName
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name)) = strFieldName
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Required)) = blnRequired
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.HasResolutionInfo)) = blnHasResolution
                 ds.Tables(0).Rows.Add(newDR)
@@ -334,7 +334,7 @@ Partial Public Class WorkOrderMain
         builder.AddRawSQLText("SELECT " & schWorkOrderFieldPosition.TableName & ".* ")
         builder.AddRawSQLText(" FROM " & schWorkOrderFieldPosition.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderGUID), "=", _
+        builder.AddSQLExpression(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID), "=", _
                            workOrderGUID, DbType.Guid)
         adapter.SelectCommand = builder.BuildDbCommand
         adapter.SelectCommand.Connection = dbConn
@@ -355,14 +355,14 @@ Partial Public Class WorkOrderMain
             drFieldPosition = dtWOFieldPos.NewRow
             ' The work center row is looked up once per source row, and the association values
             ' are copied into each position row.
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderWorkCenterAssocGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Components are read through the WorkFlowFieldOld SortNumber column, so
             ' dsWorkComps rows must expose that column name. Their positions are used
             ' unshifted.
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drComp(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.SortNumber))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderFieldGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.GUID))
 
             dtWOFieldPos.Rows.Add(drFieldPosition)
             iFieldPos = dtWOFieldPos.Rows.Count
@@ -376,15 +376,15 @@ Partial Public Class WorkOrderMain
             drWO_WCA = GetWOWorkCenterDataRow(drField, workOrderGUID)
 
             drFieldPosition = dtWOFieldPos.NewRow
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderWorkCenterAssocGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Field positions are shifted past the rows already in the table. For example,
             ' with 2 rows loaded for this work order and 3 components added, iFieldPos is 5,
             ' so a field with SortNumber 1 gets position 6. If dsWorkComps is empty, iFieldPos
             ' stays 0 even when rows were loaded. A null SortNumber makes CInt throw.
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = CInt(drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.SortNumber))) + iFieldPos
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderFieldGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.GUID))
 
             dtWOFieldPos.Rows.Add(drFieldPosition)
         Next
@@ -415,7 +415,7 @@ Partial Public Class WorkOrderMain
         builder.AddRawSQLText("SELECT " & schWorkOrderFieldPosition.TableName & ".* ")
         builder.AddRawSQLText(" FROM " & schWorkOrderFieldPosition.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderGUID), "=", _
+        builder.AddSQLExpression(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID), "=", _
                            workOrderGUID, DbType.Guid)
 
         adapter.SelectCommand = builder.BuildDbCommand
@@ -429,12 +429,12 @@ Partial Public Class WorkOrderMain
             drWO_WCA = GetWOWorkCenterDataRow(drField, workOrderGUID)
 
             drFieldPosition = dtWOFieldPos.NewRow
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderWorkCenterAssocGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Positions are taken as stored, with no offset for rows already present.
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.SortNumber))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.WorkOrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderFieldGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.GUID))
 
             dtWOFieldPos.Rows.Add(drFieldPosition)
         Next
@@ -458,11 +458,11 @@ Partial Public Class WorkOrderMain
         builder.AddRawSQLText("SELECT " & schWorkOrderField.TableName & ".* ")
         builder.AddRawSQLText(" FROM " & schWorkOrderField.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.WorkOrderGUID), "=", _
+        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID), "=", _
                            p_workOrderGUID, DbType.Guid)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.FieldName), "=", _
-                             p_drFlowFields(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.FieldName)), DbType.String)
+        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name), "=", _
+                             p_drFlowFields(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Field_Name)), DbType.String)
         builder.AddRawSQLText(" AND ")
         builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup), "=", _
                            p_drFlowFields(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.FieldGroup)), DbType.String)

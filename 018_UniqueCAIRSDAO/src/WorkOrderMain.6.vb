@@ -106,8 +106,8 @@ Partial Public Class WorkOrderMain
         End If
         ' The order organization is not checked, so an empty GUID is passed to the number
         ' generator as it is.
-        Dim ordOrgGUID As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable.Item(schOrderMain.Fn(Schema.WorkOrderMain.Fields.OrderOrganizationGUID, False)))
-        Dim orderNumber As String = CreateAutomaticOrderNumber(Unique.DTO.Table.AutoNumberSchema.Component.WorkOrderID, ordOrgGUID, "", False)
+        Dim ordOrgGUID As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable.Item(schOrderMain.Fn(Schema.WorkOrderMain.Fields.OrganizationGUID, False)))
+        Dim orderNumber As String = CreateAutomaticOrderNumber(Unique.DTO.Table.AutoNumberSchema.Component.Work_Order, ordOrgGUID, "", False)
 
         Dim objDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim objDisplayBuilderHelper As New DisplayBuilderHelper
@@ -117,28 +117,28 @@ Partial Public Class WorkOrderMain
         Dim nOrderMainGUID As Guid = Guid.NewGuid()
         With drOrderMain
             .Item(Schema.WorkOrderMain.Fields.GUID.ToString()) = nOrderMainGUID
-            .Item(Schema.WorkOrderMain.Fields.Number.ToString()) = orderNumber
+            .Item(Schema.WorkOrderMain.Fields.Order_Number.ToString()) = orderNumber
             .Item(Schema.WorkOrderMain.Fields.WorkFlowGUID.ToString()) = orderSubmitterGuid
             .Item(Schema.WorkOrderMain.Fields.SiteGUID.ToString()) = siteGUID
             ' Optional fields are copied only when their key is present, and absent keys leave the
             ' new row's column at its default.
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.AccountGUID.ToString())
-            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.OrderOrganizationGUID.ToString())
+            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.OrganizationGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.OrganizationGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.AssetGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.BuildingGUID.ToString())
-            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.ContactName.ToString())
-            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.ContactPhone.ToString())
+            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.Contact_Name.ToString())
+            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.Contact_Phone.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.PowerGroupGUID.ToString())
-            .Item(Schema.WorkOrderMain.Fields.CreatedByGUID.ToString()) = m_UserPrivs.UserGUID
+            .Item(Schema.WorkOrderMain.Fields.Created_By_User_GUID.ToString()) = m_UserPrivs.UserGUID
             ' A single timestamp is used so the open date and the record-created date are exactly
             ' equal.
             Dim nOpenDateCurrent As DateTime = Now()
-            .Item(Schema.WorkOrderMain.Fields.OpenDate.ToString()) = nOpenDateCurrent
-            .Item(Schema.WorkOrderMain.Fields.RecordCreatedDate.ToString()) = nOpenDateCurrent
-            .Item(Schema.WorkOrderMain.Fields.CurrentStatus.ToString()) = Schema.WorkOrderMain.CurrentStatus.Open
+            .Item(Schema.WorkOrderMain.Fields.Open_Date.ToString()) = nOpenDateCurrent
+            .Item(Schema.WorkOrderMain.Fields.System_Open_Date.ToString()) = nOpenDateCurrent
+            .Item(Schema.WorkOrderMain.Fields.Current_Status.ToString()) = Schema.WorkOrderMain.CurrentStatus.Open
             .Item(Schema.WorkOrderMain.Fields.StatusSequence.ToString()) = 0 ' Since it is new so start with 0
-            .Item(Schema.WorkOrderMain.Fields.IsTrouble.ToString()) = False
+            .Item(Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString()) = False
         End With
         tblOrderMain.Rows.Add(drOrderMain)
 
@@ -190,7 +190,7 @@ Partial Public Class WorkOrderMain
             ' The sub-order number command is built once and reused for every package in the loop.
             Dim dcMainOrderNumberCommand As DbCommand = Me.FindSubOrderNumbersCommand(dtoProject.GeneralOrderNumber, objDAOHelper)
 
-            Dim outputFieldName As String = Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.WorkOrderGuid.ToString()
+            Dim outputFieldName As String = Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.OrderGUID.ToString()
             Const inputFieldName As String = "GUID"
             Dim inputFieldValue As Guid
             ' The column ordinal is looked up once, and a package table without a "GUID" column
@@ -220,7 +220,7 @@ Partial Public Class WorkOrderMain
 
                     ' The in-memory row is updated so the list returned below shows the new order
                     ' without a reload.
-                    drPackage(schemaPackage.Fn(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.WorkOrderGuid, False)) = orderGuid
+                    drPackage(schemaPackage.Fn(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.OrderGUID, False)) = orderGuid
                 End If
             Next
 
@@ -263,7 +263,7 @@ Partial Public Class WorkOrderMain
         ' A workflow that fails to load counts as not a trouble workflow.
         Dim isTrouble As Boolean = Me.LoadIsTroubleWorkFlow(workFlowGuid)
 
-        Dim packageGuid As Guid = GuidHelper.ObjectToGuid(drPackage(schPackage.Fn(Schema.View.WorkPackageList.Fields.WorkPackageGuid, False)))
+        Dim packageGuid As Guid = GuidHelper.ObjectToGuid(drPackage(schPackage.Fn(Schema.View.WorkPackageList.Fields.PackageGUID, False)))
         Dim workFlowDaysToComplete As Integer = Me.GetWorkFlow_DaysToCompletion(p_daoHelper, workFlowGuid)
         ' Zero days to completion falls back to seven, so a project opened on day D gets a due
         ' date of D + 7, while a workflow with 10 days gives D + 10.
@@ -334,7 +334,7 @@ Partial Public Class WorkOrderMain
                 End If
 
                 ' check to make sure the field is the right one for orderOrgGuid
-                If orderOrgFieldName = Schema.WorkOrderMain.Fields.OrderOrganizationGUID.ToString Then
+                If orderOrgFieldName = Schema.WorkOrderMain.Fields.OrganizationGUID.ToString Then
                     orderOrgGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
                 End If
 
@@ -359,7 +359,7 @@ Partial Public Class WorkOrderMain
                 End If
 
                 ' check to make sure the field is the right one for orderSubmitterGuid
-                If orderOrgFieldName = Schema.WorkOrderMain.Fields.OrderSubmitterGUID.ToString Then
+                If orderOrgFieldName = Schema.WorkOrderMain.Fields.Created_By_User_GUID.ToString Then
                     orderSubmitterGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
                 End If
 
@@ -376,12 +376,12 @@ Partial Public Class WorkOrderMain
         With drOrderMain
             .Item(4) = drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.Title.ToString())
             .Item(Schema.WorkOrderMain.Fields.GUID.ToString()) = nOrderMainGUID
-            .Item(Schema.WorkOrderMain.Fields.Number.ToString()) = orderNumber
+            .Item(Schema.WorkOrderMain.Fields.Order_Number.ToString()) = orderNumber
             .Item(Schema.WorkOrderMain.Fields.WorkFlowGUID.ToString()) = workFlowGuid
             ' Project values are written first, and the non-empty package-field values assigned
             ' further down replace them.
             .Item(Schema.WorkOrderMain.Fields.SiteGUID.ToString()) = dtoProject.SiteGUID
-            .Item(Schema.WorkOrderMain.Fields.OrderOrganizationGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.OrganizationGUID)
+            .Item(Schema.WorkOrderMain.Fields.OrganizationGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.OrganizationGUID)
             .Item(Schema.WorkOrderMain.Fields.OrganizationGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.SubscriberGUID)
             .Item(Schema.WorkOrderMain.Fields.AssetGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.SwitchGUID)
             If buildingGuid <> Guid.Empty Then
@@ -390,24 +390,24 @@ Partial Public Class WorkOrderMain
                 .Item(Schema.WorkOrderMain.Fields.BuildingGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.BuildingGUID)
             End If
             If contactName = "" Then
-                .Item(Schema.WorkOrderMain.Fields.ContactName.ToString()) = dtoProject.ContactName
+                .Item(Schema.WorkOrderMain.Fields.Contact_Name.ToString()) = dtoProject.ContactName
             Else
-                .Item(Schema.WorkOrderMain.Fields.ContactName.ToString()) = contactName
+                .Item(Schema.WorkOrderMain.Fields.Contact_Name.ToString()) = contactName
             End If
             If contactPhone = "" Then
-                .Item(Schema.WorkOrderMain.Fields.ContactPhone.ToString()) = dtoProject.ContactPhone
+                .Item(Schema.WorkOrderMain.Fields.Contact_Phone.ToString()) = dtoProject.ContactPhone
             Else
-                .Item(Schema.WorkOrderMain.Fields.ContactPhone.ToString()) = contactPhone
+                .Item(Schema.WorkOrderMain.Fields.Contact_Phone.ToString()) = contactPhone
             End If
-            .Item(Schema.WorkOrderMain.Fields.CreatedByGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.CreatedByUserGUID)
+            .Item(Schema.WorkOrderMain.Fields.Created_By_User_GUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.CreatedByUserGUID)
             .Item(Schema.WorkOrderMain.Fields.TitleCode.ToString) = drPackage(Schema.View.WorkPackageList.Fields.Title.ToString())
             ' The open date follows the project rather than the current time, while the
             ' record-created date uses the current time.
-            .Item(Schema.WorkOrderMain.Fields.OpenDate.ToString()) = dtoProject.ProjectOpenDate
-            .Item(Schema.WorkOrderMain.Fields.RecordCreatedDate.ToString()) = Now
-            .Item(Schema.WorkOrderMain.Fields.CurrentStatus.ToString()) = Schema.WorkOrderMain.CurrentStatus.Open
+            .Item(Schema.WorkOrderMain.Fields.Open_Date.ToString()) = dtoProject.ProjectOpenDate
+            .Item(Schema.WorkOrderMain.Fields.System_Open_Date.ToString()) = Now
+            .Item(Schema.WorkOrderMain.Fields.Current_Status.ToString()) = Schema.WorkOrderMain.CurrentStatus.Open
             .Item(Schema.WorkOrderMain.Fields.StatusSequence.ToString()) = 0 ' Since it is new so start with 0
-            .Item(Schema.WorkOrderMain.Fields.IsTrouble.ToString()) = isTrouble
+            .Item(Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString()) = isTrouble
             ' The due date is counted from the project open date, not from the time the order is
             ' created.
             .Item(23) = DateAdd(DateInterval.Day, workFlowDaysToComplete, dtoProject.ProjectOpenDate)
@@ -425,7 +425,7 @@ Partial Public Class WorkOrderMain
             End If
 
             If orderOrgGuid <> Guid.Empty Then
-                .Item(Schema.WorkOrderMain.Fields.OrderOrganizationGUID.ToString()) = orderOrgGuid
+                .Item(Schema.WorkOrderMain.Fields.OrganizationGUID.ToString()) = orderOrgGuid
             End If
             If siteGuid <> Guid.Empty Then
                 .Item(Schema.WorkOrderMain.Fields.SiteGUID.ToString()) = siteGuid
@@ -440,7 +440,7 @@ Partial Public Class WorkOrderMain
                 .Item(Schema.WorkOrderMain.Fields.StreetGUID.ToString()) = streetGuid
             End If
             If orderSubmitterGuid <> Guid.Empty Then
-                .Item(Schema.WorkOrderMain.Fields.OrderSubmitterGUID.ToString()) = orderSubmitterGuid
+                .Item(Schema.WorkOrderMain.Fields.Created_By_User_GUID.ToString()) = orderSubmitterGuid
             End If
             'Check for extension fields values
             For Each extensionField As KeyValuePair(Of String, String) In dictExtensionFields
@@ -469,9 +469,9 @@ Partial Public Class WorkOrderMain
 
         ' These entries are overwritten for each package, so after a multi-package run they hold
         ' only the last order's values.
-        p_modelState.HashTable(Schema.View.WorkPackageList.Fields.OrderNumber.ToString()) = orderNumber
-        p_modelState.HashTable(Schema.View.WorkPackageList.Fields.WorkOrderGuid.ToString()) = nOrderMainGUID
-        p_modelState.HashTable(Schema.View.WorkPackageList.Fields.IsTrouble.ToString()) = isTrouble
+        p_modelState.HashTable(Schema.View.WorkPackageList.Fields.Order_Number.ToString()) = orderNumber
+        p_modelState.HashTable(Schema.View.WorkPackageList.Fields.OrderGUID.ToString()) = nOrderMainGUID
+        p_modelState.HashTable(Schema.View.WorkPackageList.Fields.Is_Trouble_Ticket.ToString()) = isTrouble
         Return nOrderMainGUID
     End Function
 

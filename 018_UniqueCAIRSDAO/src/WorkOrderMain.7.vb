@@ -156,9 +156,9 @@ Partial Public Class WorkOrderMain
             BuildRelatedRecord(workOrderGUID, RelatedRecordGUID, RelatedRecordType, displayName)
         End If
 
-        If GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.AuthorizationCodeGUID.ToString)) <> Guid.Empty Then
+        If GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.AuthCodeGUID.ToString)) <> Guid.Empty Then
             RelatedRecordType = "AuthCodes"
-            RelatedRecordGUID = GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.AuthorizationCodeGUID.ToString))
+            RelatedRecordGUID = GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.AuthCodeGUID.ToString))
             displayName = GetNumberName(FindAuthCode(RelatedRecordGUID))
 
             BuildRelatedRecord(workOrderGUID, RelatedRecordGUID, RelatedRecordType, displayName)
@@ -422,7 +422,7 @@ Partial Public Class WorkOrderMain
 
     Private Function FindSubOrderNumbersCommand(ByVal mainOrderNumber As String, ByVal p_daoHelper As DAOHelper) As DbCommand
 
-        Dim fldName As String = Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.OrderNumber.ToString()
+        Dim fldName As String = Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.Order_Number.ToString()
 
         Dim bldrCommand As New DAOHelper.DAOCommandBuilder(p_daoHelper)
 

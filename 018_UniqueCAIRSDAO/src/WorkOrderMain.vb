@@ -38,15 +38,15 @@ Partial Public Class WorkOrderMain
     Private Shared Function GetSettings() As DAOBase.DAOBaseHelper
         Dim helper As DAOBase.DAOBaseHelper = New DAOBase.DAOBaseHelper(New Actions.WorkOrderMain, "Work Order Main")
         ' Lists are ordered by current status first and by order number within each status.
-        helper.PrimarySortField = Schema.WorkOrderMain.Fields.CurrentStatus.ToString
-        helper.SecondarySortField = Schema.WorkOrderMain.Fields.OrderNumber.ToString
+        helper.PrimarySortField = Schema.WorkOrderMain.Fields.Current_Status.ToString
+        helper.SecondarySortField = Schema.WorkOrderMain.Fields.Order_Number.ToString
         helper.Displays.List = "WorkOrderMain.List"
         helper.Displays.InsertUpdate = "WorkOrderMain.InsertUpdate"
 
         helper.BilledAssignmentAssocSchema = New Schema.BilledAssignmentOrderAssoc
         ' Records from billed assignments are linked to orders through the association schema
         ' above and are identified by order number.
-        helper.BilledAssignmentPrimaryNameField = Schema.WorkOrderMain.Fields.OrderNumber.ToString
+        helper.BilledAssignmentPrimaryNameField = Schema.WorkOrderMain.Fields.Order_Number.ToString
 
         Return helper
     End Function
@@ -237,14 +237,14 @@ Partial Public Class WorkOrderMain
                     ThrowErrorIfOrderAlreadyClosedOrCancelled(workOrder.Values)
                     ' An order that is already on hold is reported as a warning rather than
                     ' silently skipped, so the caller can see it was not changed.
-                    If (workOrder.Values.CurrentStatus = Schema.WorkOrderMain.CurrentStatus.OnHold) Then
+                    If (workOrder.Values.CurrentStatus = DTO.Table.WorkOrderMain.CurrentStatus.OnHold) Then
                         Throw New ApplicationException("The order, " & workOrder.Values.OrderNumber & " is already on hold.")
                     End If
                     ' The status is changed before logging and notifying. The row is saved last,
                     ' after the log entry and email calls have run.
-                    workOrder.Values.CurrentStatus = Schema.WorkOrderMain.CurrentStatus.OnHold
+                    workOrder.Values.CurrentStatus = DTO.Table.WorkOrderMain.CurrentStatus.OnHold
                     CreateLogEntryForSingleOrder(workOrder.Values, logMessage, Schema.WorkOrderActivity.LogSource.System)
-                    SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, Schema.WorkOrderMain.CurrentStatus.OnHold)
+                    SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, DTO.Table.WorkOrderMain.CurrentStatus.OnHold)
                     MyBase.DoUpdateWithoutDisplay(workOrder.Table, Nothing)
                     atLeastOneSuccessfulUpdate = True
                 Catch ex As Exception
@@ -279,7 +279,7 @@ Partial Public Class WorkOrderMain
                     ThrowErrorIfOrderAlreadyClosedOrCancelled(workOrder.Values)
                     ' Releasing requires the order to be on hold right now. Any other status is
                     ' reported as a warning for this order.
-                    If (workOrder.Values.CurrentStatus <> Schema.WorkOrderMain.CurrentStatus.OnHold) Then
+                    If (workOrder.Values.CurrentStatus <> DTO.Table.WorkOrderMain.CurrentStatus.OnHold) Then
                         Throw New ApplicationException("The order, " & workOrder.Values.OrderNumber & " is not on hold and does not need to be released.")
                     End If
                     ' A released order always goes to InProgress, whatever its status was before
@@ -316,7 +316,7 @@ Partial Public Class WorkOrderMain
                     ' Cancel has no status check beyond the closed/cancelled call, so an order
                     ' that is on hold can be cancelled directly.
                     ThrowErrorIfOrderAlreadyClosedOrCancelled(workOrder.Values)
-                    workOrder.Values.CurrentStatus = Schema.WorkOrderMain.CurrentStatus.Cancelled
+                    workOrder.Values.CurrentStatus = DTO.Table.WorkOrderMain.CurrentStatus.Cancelled
                     ' SystemCloseDate is always overwritten with the time of the cancel, even when
                     ' a manual CloseDate already exists.
                     workOrder.Values.SystemCloseDate = Now
@@ -327,7 +327,7 @@ Partial Public Class WorkOrderMain
                     ' Runs before this order's row is saved. If this call throws, the order is
                     ' counted as failed and its status change is not saved.
                     SingleOrderCloseRelatedPackages(workOrder.Values.GUID)
-                    SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, Schema.WorkOrderMain.CurrentStatus.Cancelled)
+                    SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, DTO.Table.WorkOrderMain.CurrentStatus.Cancelled)
                     MyBase.DoUpdateWithoutDisplay(workOrder.Table, Nothing)
                     atLeastOneSuccessfulUpdate = True
                 Catch ex As Exception

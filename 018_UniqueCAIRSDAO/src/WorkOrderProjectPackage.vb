@@ -182,7 +182,7 @@ Public Class WorkOrderProjectPackage
 		workOrderGuid = CType(p_modelState.HashTable(workPackageListStruct.Fn(View.WorkPackageList.Fields.OrderGUID, False)), Guid)
 		' CDate converts strings using the current culture. DbType.Date stores the date without
 		' its time.
-		cancelDate = CDate(p_modelState.HashTable(workPackageListStruct.Fn(View.WorkPackageList.Fields.CancelledDate, False)))
+		cancelDate = CDate(p_modelState.HashTable(workPackageListStruct.Fn(View.WorkPackageList.Fields.Cancel_Package_Date, False)))
 
 		' This helper gets no connection or transaction, so the update does not join one held by
 		' this DAO.
@@ -192,7 +192,7 @@ Public Class WorkOrderProjectPackage
 		dCommand.AddRawSQLText("UPDATE ")
 		dCommand.AddRawSQLText(workPackageListStruct.ViewName)
 		dCommand.AddRawSQLText(" SET ")
-		dCommand.AddSQLExpression(workPackageListStruct.Fn(View.WorkPackageList.Fields.CancelledDate, False), "=", cancelDate, DbType.Date)
+		dCommand.AddSQLExpression(workPackageListStruct.Fn(View.WorkPackageList.Fields.Cancel_Package_Date, False), "=", cancelDate, DbType.Date)
 		dCommand.AddRawSQLText(" WHERE ")
 		dCommand.AddSQLExpression(workPackageListStruct.Fn(View.WorkPackageList.Fields.Guid, False), "=", workPackageGuid, DbType.Guid)
 		cmd = dCommand.BuildDbCommand(True)
@@ -216,13 +216,13 @@ Public Class WorkOrderProjectPackage
 		' the original description. Example: "Work Package cancelled on: " + the date in the
 		' current culture + CRLF + the old description.
 		workOrderGuid = CType(p_modelState.HashTable("GUID"), Guid)
-		cancelDate = CDate(p_modelState.HashTable(View.WorkPackageList.Fields.CancelledDate.ToString))
+		cancelDate = CDate(p_modelState.HashTable(View.WorkPackageList.Fields.Cancel_Package_Date.ToString))
 		wopDescription = String.Empty
 
 		dt = WorkOrder.GetWorkOrderHeader(workOrderGuid)
 		wopDescription = "Work Package cancelled on: " & cancelDate.ToString & vbCrLf
 		' The order header must return at least one row, or Rows(0) throws.
-		wopDescription &= IsItDBNull.GetString(dt.Rows(0)(workOrderHeaderStruct.Fn(View.WorkOrderHeader.Fields.wrkDescription)), False)
+		wopDescription &= IsItDBNull.GetString(dt.Rows(0)(workOrderHeaderStruct.Fn(View.WorkOrderHeader.Fields.Description)), False)
 		WorkOrder.DoUpdate_WODesc(workOrderGuid, String.Empty, wopDescription)
 	End Sub
 	Protected Overrides Sub DoInsert(p_modelState As Utilities.ModelState)
@@ -455,7 +455,7 @@ Public Class WorkOrderProjectPackage
 			esiAssignedListView = New View.EquipmentServiceItemAssignedList
 			' If any assigned item already references this package, its items were added before
 			' and the method does nothing. This keeps repeat calls from duplicating rows.
-			If (Me.RecordInUse(dh, packageGuid, esiAssignedListView.ViewName, esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.PackageGUID, False))) = True Then
+			If (Me.RecordInUse(dh, packageGuid, esiAssignedListView.ViewName, esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.WorkPackageGUID, False))) = True Then
 				Exit Sub
 			End If
 			msPackage = New Utilities.ModelState(String.Empty)
@@ -482,14 +482,14 @@ Public Class WorkOrderProjectPackage
 			' is inserted with the same model state it was listed into.
 			For Each drConfigPackageItem As DataRow In cpTable.Rows
 				Dim drNewEsi As DataRow = esiTable.NewRow
-				Dim equipOrService_Item_GUID As Object = drConfigPackageItem(Schema.ConfigurationPackageItems.Fields.EquipmentOrServiceItemGUID.ToString)
-				Dim contract_LineGUID As Guid = CType(drConfigPackageItem(Schema.ConfigurationPackageItems.Fields.ConfigPackageREFGUID.ToString), Guid)
-				Dim requestedQty As Object = drConfigPackageItem(Schema.ConfigurationPackageItems.Fields.Quantity.ToString)
+				Dim equipOrService_Item_GUID As Object = drConfigPackageItem(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString)
+				Dim contract_LineGUID As Guid = CType(drConfigPackageItem(Schema.ConfigurationPackageItems.Fields.PackageGUID.ToString), Guid)
+				Dim requestedQty As Object = drConfigPackageItem(Schema.ConfigurationPackageItems.Fields.Quantity_Needed.ToString)
 
 				' Populate Data Set With Values From Work Package
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.Guid, False)) = Guid.NewGuid
-				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.OrderGUID, False)) = assignmentGUID
-				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.PackageGUID, False)) = packageGuid
+				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.WorkOrderGUID, False)) = assignmentGUID
+				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.WorkPackageGUID, False)) = packageGuid
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.PackageOrder, False)) = packageOrderValue
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.QuantityAssigned, False)) = requestedQty
 				' PWY-1370 - misc equip does not get assigned here properly because item is empty.
@@ -499,7 +499,7 @@ Public Class WorkOrderProjectPackage
 				' Both the contract line and the config line take the configuration package
 				' reference GUID.
 				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.ConfigLineGuid)) = contract_LineGUID
-				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.Site_GUID)) = siteGuid
+				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.SiteGUID)) = siteGuid
 				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.sampleContractLineItem)) = True
 				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.ItemSelected)) = False
 				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.cmbItemSelected)) = 0
@@ -515,7 +515,7 @@ Public Class WorkOrderProjectPackage
 					esiItemModelState = New Utilities.ModelState(String.Empty)
 					valueField = View.EquipmentServiceItemAssignedList.AdditionalFields.ContractLineGuid.ToString
 					esiItemModelState.HashTable(valueField) = contract_LineGUID
-					esiItemModelState.HashTable(View.EquipmentServiceItemAssignedList.AdditionalFields.Site_GUID.ToString) = siteGuid
+					esiItemModelState.HashTable(View.EquipmentServiceItemAssignedList.AdditionalFields.SiteGUID.ToString) = siteGuid
 					daoEsi.GetDropdown_ForServerAction(esiItemModelState, Me.m_UserPrivs)
 					itemsDt = CType(esiItemModelState.HashTable("DataSet"), DataSet).Tables(0)
 					If itemsDt.Rows.Count > 0 Then
@@ -528,7 +528,7 @@ Public Class WorkOrderProjectPackage
 					Me.AddWarningToModelState(p_modelState, "Failed to add an equipment or service because no items were available.")
 					Continue For
 				End If
-				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentItemGUID, False)) = equipOrService_Item_GUID
+				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID, False)) = equipOrService_Item_GUID
 
 				esiTable.Rows.Add(drNewEsi)
 			Next

@@ -30,8 +30,8 @@ Public Class WorkOrderProjectResourceApproval
         ' The primary key is the same field as the parent GUID, so an approval record is
         ' addressed by its work order project GUID.
         s.PrimaryKeyName = s.ParentGuidFieldName
-        s.Displays.InsertUpdate = DisplayItems.WorkOrderProjectResourceApproval.InsertUpdate
-        s.Displays.List = DisplayItems.WorkOrderProjectResourceApproval.List
+        s.Displays.InsertUpdate = Common.Display.Keys.WorkOrderProjectResourceApproval.InsertUpdate
+        s.Displays.List = Common.Display.Keys.WorkOrderProjectResourceApproval.List
 
         Return s
 
@@ -44,10 +44,10 @@ Public Class WorkOrderProjectResourceApproval
 
         Select Case p_modelState.ActionKey
 
-            Case ActionsGeneric.WorkOrderProjectResourceApproval.ListSummarySP
+            Case Common.Actions.WorkOrderProjectResourceApproval.ListSummarySP
                 DoList_ListSummarySP(p_modelState)
 
-            Case ActionsGeneric.WorkOrderProjectResourceApproval.ListSummary
+            Case Common.Actions.WorkOrderProjectResourceApproval.ListSummary
 
                 ' Sorts by activity first and by project name within each activity, e.g.
                 ' "ORDER BY Activity, WorkOrderProjectName".
@@ -59,11 +59,11 @@ Public Class WorkOrderProjectResourceApproval
                                             )
                 DoList(p_modelState, "WorkOrderProjectResourceApproval.ListSummary", Nothing, orderBy)
 
-            Case ActionsGeneric.WorkOrderProjectResourceApproval.DeleteRejectedRecord
+            Case Common.Actions.WorkOrderProjectResourceApproval.DeleteRejectedRecord
 
                 DoDeleteRejectedRecord(p_modelState)
 
-            Case ActionsGeneric.WorkOrderProjectResourceApproval.UpdateWorkProjectClosedDate
+            Case Common.Actions.WorkOrderProjectResourceApproval.UpdateWorkProjectClosedDate
 
                 DoUpdateWorkProjectClosedDate(p_modelState)
 
@@ -101,15 +101,15 @@ Public Class WorkOrderProjectResourceApproval
                     bldr.AddRawSQLText("UPDATE ")
                     bldr.AddRawSQLText(workProjectSchema.TableName)
                     bldr.AddRawSQLText(" SET ")
-                    bldr.AddSQLExpression(workProjectSchema.Fn(WorkProject.Fields.ClosedDate), "=", dt, DbType.DateTime)
+                    bldr.AddSQLExpression(workProjectSchema.Fn(WorkProject.Fields.Project_Close_Date), "=", dt, DbType.DateTime)
                     bldr.AddRawSQLText(" WHERE ")
-                    bldr.AddSQLExpression(workProjectSchema.Fn(WorkProject.Fields.WorkProjectGUID), "=", workProjectGUID, DbType.Guid)
+                    bldr.AddSQLExpression(workProjectSchema.Fn(WorkProject.Fields.GUID), "=", workProjectGUID, DbType.Guid)
 
                     Dim cmd As System.Data.Common.DbCommand = bldr.BuildDbCommand(True)
                     helper.DB.ExecuteNonQuery(cmd)
 
                     Transaction.Commit()
-                    p_modelState.HashTable.Add(WorkProject.Fields.ClosedDate.ToString, dt)
+                    p_modelState.HashTable.Add(WorkProject.Fields.Project_Close_Date.ToString, dt)
 
                 Catch ex As Exception
 
@@ -162,13 +162,13 @@ Public Class WorkOrderProjectResourceApproval
                     bldr.AddRawSQLText("SELECT ")
                     bldr.AddRawSQLText(approvalSchema.Fn(WorkProjectRMApproval.Fields.CAApprovalGUID, True))
                     bldr.AddRawSQLText(" FROM ")
-                    bldr.AddRawSQLText(SQLInnerJoin(packageListView.ViewName, _
+                    bldr.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(packageListView.ViewName, _
                                                     packageListView.Fn(WorkPackageList.Fields.PackageGUID), _
                                                     workProjectRMApprovalAssco.TableName, _
                                                     workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.WorkOrderProjectGUID), _
                                                     True, Nothing, False))
 
-                    bldr.AddRawSQLText(SQLInnerJoin(workProjectRMApprovalAssco.TableName, _
+                    bldr.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(workProjectRMApprovalAssco.TableName, _
                                                     workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.CAApprovalGUID), _
                                                     approvalSchema.TableName, _
                                                     approvalSchema.Fn(WorkProjectRMApproval.Fields.CAApprovalGUID), _
@@ -250,10 +250,10 @@ Public Class WorkOrderProjectResourceApproval
         Dim listDataSet As DataSet = p_modelState.HashTable.Item("DataSet")
         Dim pendingApprovalView As New View.WorkProjectRMPendingApproval
 
-        listDataSet.Tables(pendingApprovalView.ViewName).Columns(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.ApprovalStatus)).ColumnName = "OLD1"
-        listDataSet.Tables(pendingApprovalView.ViewName).Columns.Add(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.ApprovalStatus), GetType(String))
+        listDataSet.Tables(pendingApprovalView.ViewName).Columns(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status)).ColumnName = "OLD1"
+        listDataSet.Tables(pendingApprovalView.ViewName).Columns.Add(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status), GetType(String))
 
-        Dim statusColumn As DataColumn = listDataSet.Tables(pendingApprovalView.ViewName).Columns(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.ApprovalStatus))
+        Dim statusColumn As DataColumn = listDataSet.Tables(pendingApprovalView.ViewName).Columns(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status))
         CopyExtendedProperties(statusColumn, listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1"), True)
         Properties.ColumnVisible(listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1")) = True
         Dim statusNumber As Integer
@@ -266,7 +266,7 @@ Public Class WorkOrderProjectResourceApproval
             ' member.
             statusNumber = CInt(drow.Item("OLD1"))
             statusDescription = [Enum].GetName(GetType(WorkProjectRMApproval.ApprovalStatus), statusNumber)
-            drow.Item(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.ApprovalStatus)) = statusDescription
+            drow.Item(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status)) = statusDescription
         Next
 
         p_modelState.HashTable.Item("DataSet") = listDataSet

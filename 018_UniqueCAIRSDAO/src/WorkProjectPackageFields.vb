@@ -644,8 +644,8 @@ Public Class WorkProjectPackageFields
                 End If
                 Dim schemaWOField As New UNI.Schema.WorkOrderField
                 Dim group As New utils.Search.Group(Unique.Utilities.Search.SearchOperator.[And])
-                group.AddItemToSearch(New utils.Search.Item(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.WorkOrderGUID, False), "=", orderGUID, System.Data.DbType.Guid, "", utils.Search.SimpleSqlFunctionType.None))
-                group.AddItemToSearch(New utils.Search.Item(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.FieldName, False), "=", strDisplayname, System.Data.DbType.String, "", utils.Search.SimpleSqlFunctionType.None))
+                group.AddItemToSearch(New utils.Search.Item(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.OrderGUID, False), "=", orderGUID, System.Data.DbType.Guid, "", utils.Search.SimpleSqlFunctionType.None))
+                group.AddItemToSearch(New utils.Search.Item(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.Standard_Field_Name, False), "=", strDisplayname, System.Data.DbType.String, "", utils.Search.SimpleSqlFunctionType.None))
 
                 group.AddItemToSearch(New utils.Search.Item(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.Active, False), "=", False, System.Data.DbType.Boolean, "", utils.Search.SimpleSqlFunctionType.None))
                 Dim dtWOFIELD As DataTable = DoSelectWithoutDisplay(schemaWOField.TableName, group, True, Nothing, 0, "*", Nothing, False, False)

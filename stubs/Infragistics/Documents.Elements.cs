@@ -174,6 +174,7 @@ namespace Infragistics.Documents.Report
         private BandFooterElement footer;
         public IBandHeader Header { get { return header ?? (header = new BandHeaderElement()); } }
         public IBandFooter Footer { get { return footer ?? (footer = new BandFooterElement()); } }
+        public bool Stretch { get; set; } = true;
         internal BandHeaderElement PeekHeader { get { return header; } }
         internal BandFooterElement PeekFooter { get { return footer; } }
     }
@@ -365,6 +366,8 @@ namespace Infragistics.Documents.Report.Band
         Borders Borders { get; set; }
         Background Background { get; set; }
         Width Width { get; set; }
+        /// <summary>Whether the band grows to the height its content needs; the layout (Documents.Pdf.cs) sizes every band by its content.</summary>
+        bool Stretch { get; set; }
         IBandHeader Header { get; }
         IBandFooter Footer { get; }
         IBand AddBand();

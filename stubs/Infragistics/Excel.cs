@@ -16,7 +16,7 @@ namespace Infragistics.Excel
     public enum ExcelDefaultableBoolean { Default, True, False }
     public enum VerticalCellAlignment { Default, Top, Center, Bottom, Justify, Distributed }
     public enum HorizontalCellAlignment { Default, General, Left, Center, Right, Fill, Justify, CenterAcrossSelection, Distributed }
-    public enum CellBorderLineStyle { Default, None, Thin, Medium, Dashed, Dotted, Thick, Double, Hair, MediumDashed, DashDot, MediumDashDot, DashDotDot, MediumDashDotDot, SlantedDashDot }
+    public enum CellBorderLineStyle { Default, None, Thin, Medium, Dashed, Dotted, Thick, Double, Hair, MediumDashed, DashDot, MediumDashDot, DashDotDot, MediumDashDotDot, SlantedDashDot, OutlineDashed }
     public enum FillPatternStyle { Default, None, Solid, Gray50Percent, Gray75Percent, Gray25Percent }
     public enum FontUnderlineStyle { Default, None, Single, Double, SingleAccounting, DoubleAccounting }
 
@@ -443,6 +443,7 @@ namespace Infragistics.Excel
                 case CellBorderLineStyle.Thin: return BorderStyle.Thin;
                 case CellBorderLineStyle.Medium: return BorderStyle.Medium;
                 case CellBorderLineStyle.Dashed: return BorderStyle.Dashed;
+                case CellBorderLineStyle.OutlineDashed: return BorderStyle.Dashed;
                 case CellBorderLineStyle.Dotted: return BorderStyle.Dotted;
                 case CellBorderLineStyle.Thick: return BorderStyle.Thick;
                 case CellBorderLineStyle.Double: return BorderStyle.Double;

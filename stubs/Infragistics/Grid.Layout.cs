@@ -310,6 +310,10 @@ namespace Infragistics.Win.UltraWinGrid
         public AutoSizeEdit AutoSizeEdit { get; set; }
         public DefaultableBoolean CellMultiLine { get; set; }
         public string MaskInput { get; set; }
+        public Infragistics.Win.UltraWinMaskedEdit.MaskMode MaskDataMode { get; set; }
+        public Infragistics.Win.UltraWinMaskedEdit.MaskMode MaskDisplayMode { get; set; }
+        public Infragistics.Win.UltraWinMaskedEdit.MaskMode MaskClipMode { get; set; }
+        public string RegexPattern { get; set; }
         public object DefaultCellValue { get; set; }
         public int FieldLen { get; set; }
         public bool TabStop { get; set; } = true;

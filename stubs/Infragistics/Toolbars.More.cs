@@ -33,6 +33,30 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         /// <summary>The tools of this area (the stand-in has no tools inherited from a base form).</summary>
         public ToolsCollection NonInheritedTools { get { return this; } }
+
+        /// <summary>Walks the tools in the order they were added.</summary>
+        public new ToolEnumerator GetEnumerator() { return new ToolEnumerator(items); }
+    }
+
+    /// <summary>Walks the tools of a ToolsCollection (MoveNext, then Current).</summary>
+    public class ToolEnumerator : IEnumerator<ToolBase>
+    {
+        private readonly IList<ToolBase> tools;
+        private int index = -1;
+
+        public ToolEnumerator(IList<ToolBase> tools) { this.tools = tools; }
+
+        public ToolBase Current { get { return index >= 0 && index < tools.Count ? tools[index] : null; } }
+        object System.Collections.IEnumerator.Current { get { return Current; } }
+        public bool MoveNext() { if (index < tools.Count) index++; return index < tools.Count; }
+        public void Reset() { index = -1; }
+        public void Dispose() { }
+    }
+
+    public partial class OptionSetsCollection
+    {
+        /// <summary>Adds an option set made by the caller; returns its index.</summary>
+        public int Add(OptionSet optionSet) { InternalAdd(optionSet); return IndexOf(optionSet); }
     }
 
     public partial class UltraToolbar

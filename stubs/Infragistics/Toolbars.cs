@@ -871,7 +871,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public bool AllowAllUp { get; set; } = true;
     }
 
-    public class OptionSetsCollection : KeyedSubObjectsCollectionBase<OptionSet>
+    public partial class OptionSetsCollection : KeyedSubObjectsCollectionBase<OptionSet>
     {
         public OptionSet Add(string key) { OptionSet o = new OptionSet(key); InternalAdd(o); return o; }
         public OptionSet Add(bool allowAllUp, string key) { OptionSet o = new OptionSet(key) { AllowAllUp = allowAllUp }; InternalAdd(o); return o; }

@@ -452,12 +452,12 @@ Partial Public Class AddModifyDisplayControl
         Return missing
     End Function
 
-    ''' <summary>Checks the record before a save: the required fields must have values. showErrors tells the user which are missing.</summary>
-    Public Function ValidateAMCData(Optional ByVal showErrors As Boolean = True) As Boolean
+    ''' <summary>Checks the record before a save: the required fields must have values. showErrors tells the user which are missing, after errorMessage when the caller gives one.</summary>
+    Public Function ValidateAMCData(Optional ByVal showErrors As Boolean = True, Optional ByVal errorMessage As String = Nothing) As Boolean
         m_grid.UpdateData()
         Dim missing As List(Of String) = MissingRequiredFields()
         If missing.Count = 0 Then Return True
-        If showErrors Then DisplayMessage.ShowMessage("The following fields require a value: " & String.Join(", ", missing), MsgBoxStyle.Exclamation, "Cannot save")
+        If showErrors Then DisplayMessage.ShowMessage(If(String.IsNullOrEmpty(errorMessage), "", errorMessage & vbCrLf & vbCrLf) & "The following fields require a value: " & String.Join(", ", missing), MsgBoxStyle.Exclamation, "Cannot save")
         Return False
     End Function
 

@@ -12,15 +12,27 @@ Partial Public Class CAIRSDetailsFormBase
     Protected Overridable Sub GetExportObjects_AddObjects(ByVal lstExport As List(Of ExportableBaseObject))
     End Sub
 
-    ''' <summary>The export objects of the form.</summary>
-    Public Function GetExportObjects() As List(Of ExportableBaseObject)
-        Dim lstExport As New List(Of ExportableBaseObject)
+    ''' <summary>
+    ''' Adds the export objects of the form's summary report; a form without a summary of its own
+    ''' exports all its objects.
+    ''' </summary>
+    Protected Overridable Sub GetExportObjects_AddObjects_SummaryReport(ByVal lstExport As List(Of ExportableBaseObject))
         GetExportObjects_AddObjects(lstExport)
+    End Sub
+
+    ''' <summary>The export objects of the form (of its summary report when createSummaryReport).</summary>
+    Public Function GetExportObjects(Optional ByVal createSummaryReport As Boolean = False) As List(Of ExportableBaseObject)
+        Dim lstExport As New List(Of ExportableBaseObject)
+        If createSummaryReport Then
+            GetExportObjects_AddObjects_SummaryReport(lstExport)
+        Else
+            GetExportObjects_AddObjects(lstExport)
+        End If
         Return lstExport
     End Function
 
-    Private Function GetExportObjectsOrTellUser() As List(Of ExportableBaseObject)
-        Dim lstExport As List(Of ExportableBaseObject) = GetExportObjects()
+    Private Function GetExportObjectsOrTellUser(Optional ByVal createSummaryReport As Boolean = False) As List(Of ExportableBaseObject)
+        Dim lstExport As List(Of ExportableBaseObject) = GetExportObjects(createSummaryReport)
         If lstExport.Count = 0 Then
             DisplayMessage.ShowMessage("The current form has no data to export.", MsgBoxStyle.Information)
             Return Nothing
@@ -28,7 +40,20 @@ Partial Public Class CAIRSDetailsFormBase
         Return lstExport
     End Function
 
-    Public Overridable Sub ExportToExcel(ByVal exportOption As UniqueExportBase.ExportOption, Optional ByVal createSummaryReport As Boolean = False)
+    ''' <summary>Exports the form's data, or its summary report when createSummaryReport.</summary>
+    Friend Overloads Sub ExportToExcel(ByVal exportOption As UniqueExportBase.ExportOption, ByVal createSummaryReport As Boolean)
+        If Not createSummaryReport Then
+            ExportToExcel(exportOption)
+            Exit Sub
+        End If
+        Dim lstExport = GetExportObjectsOrTellUser(True)
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, exportOption)
+            manager.ExportToExcel(lstExport)
+        End Using
+    End Sub
+
+    Friend Overridable Overloads Sub ExportToExcel(ByVal exportOption As UniqueExportBase.ExportOption)
         Dim lstExport = GetExportObjectsOrTellUser()
         If lstExport Is Nothing Then Exit Sub
         Using manager As New ExportManager(ExportCaption, exportOption)
@@ -36,7 +61,20 @@ Partial Public Class CAIRSDetailsFormBase
         End Using
     End Sub
 
-    Public Overridable Sub ExportToPDF(ByVal exportOption As UniqueExportBase.ExportOption, Optional ByVal createSummaryReport As Boolean = False)
+    ''' <summary>Exports the form's data, or its summary report when createSummaryReport.</summary>
+    Friend Overloads Sub ExportToPDF(ByVal exportOption As UniqueExportBase.ExportOption, ByVal createSummaryReport As Boolean)
+        If Not createSummaryReport Then
+            ExportToPDF(exportOption)
+            Exit Sub
+        End If
+        Dim lstExport = GetExportObjectsOrTellUser(True)
+        If lstExport Is Nothing Then Exit Sub
+        Using manager As New ExportManager(ExportCaption, exportOption)
+            manager.ExportToPDF(lstExport)
+        End Using
+    End Sub
+
+    Friend Overridable Overloads Sub ExportToPDF(ByVal exportOption As UniqueExportBase.ExportOption)
         Dim lstExport = GetExportObjectsOrTellUser()
         If lstExport Is Nothing Then Exit Sub
         Using manager As New ExportManager(ExportCaption, exportOption)
@@ -44,7 +82,7 @@ Partial Public Class CAIRSDetailsFormBase
         End Using
     End Sub
 
-    Public Overridable Sub ExportToXML()
+    Friend Overridable Sub ExportToXML()
         Dim lstExport = GetExportObjectsOrTellUser()
         If lstExport Is Nothing Then Exit Sub
         Using manager As New ExportManager(ExportCaption, UniqueExportBase.ExportOption.Standard)
@@ -62,7 +100,7 @@ Partial Public Class CAIRSDetailsFormBase
 
     ''' <summary>Prints the form's data (the PDF layout, sent to the printer).</summary>
     Public Overridable Sub SendToPrinter(ByVal exportOption As UniqueExportBase.ExportOption, Optional ByVal createSummaryReport As Boolean = False)
-        Dim lstExport = GetExportObjectsOrTellUser()
+        Dim lstExport = GetExportObjectsOrTellUser(createSummaryReport)
         If lstExport Is Nothing Then Exit Sub
         Using manager As New ExportManager(ExportCaption, exportOption)
             manager.ExportToPDF(lstExport, True)

@@ -19,6 +19,14 @@ Partial Public Class CAIRSMenuForm
         TabText
     End Enum
 
+    ''' <summary>
+    ''' The display options a menu item gives the forms it opens (DisplayOptionForForm,
+    ''' ToolHelper.FormDisplayOptions): ShowAll (0) shows every record and tool.
+    ''' </summary>
+    Public Enum CommonFormDisplayOptions As Long
+        ShowAll = 0
+    End Enum
+
 #Region "Construction"
 
     ''' <summary>The menu item, the navigation control and the display option the form was opened with.</summary>
@@ -107,7 +115,7 @@ Partial Public Class CAIRSMenuForm
         Get
             If m_menuModel Is Nothing Then
                 Dim model As New ReportMenuViewModel
-                If RelatedMenuItem IsNot Nothing Then model.ParentKey = RelatedMenuItem.Key
+                If MetaMenuKey IsNot Nothing Then model.ParentKey = MetaMenuKey
                 model.SupportsCustomReporting = (PrimaryRecordSchemaForMetadata IsNot Nothing)
                 Me.MenuModel = model
             End If
@@ -119,6 +127,21 @@ Partial Public Class CAIRSMenuForm
             If m_menuModel IsNot Nothing Then AddHandler m_menuModel.ReportActionClicked, AddressOf MenuModel_ReportActionClicked
         End Set
     End Property
+
+    ''' <summary>The key the form's views and reports are read and kept under: the key of the menu item it was opened from.</summary>
+    Protected Overridable ReadOnly Property MetaMenuKey As String
+        Get
+            If RelatedMenuItem Is Nothing Then Return Nothing
+            Return RelatedMenuItem.Key
+        End Get
+    End Property
+
+    ''' <summary>Brings this menu form to the front of the main window and gives it the keyboard focus.</summary>
+    Public Overridable Sub SetFormFocus()
+        If Me.IsDisposed Then Exit Sub
+        Me.Activate()
+        Me.Focus()
+    End Sub
 
     ''' <summary>A view picked in the menu's view group is shown on this form.</summary>
     Private Sub MenuModel_ReportActionClicked(ByVal sender As Object, ByVal e As ReportActionArgs)

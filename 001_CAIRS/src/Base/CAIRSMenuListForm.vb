@@ -199,9 +199,25 @@ Public Class CAIRSMenuListForm
     ''' <summary>Loads the list; False when it could not be loaded (the grid shows why).</summary>
     Protected Overridable Function InitForm() As Boolean
         If ListActionKey = String.Empty Then Return False
-        InitForm_DoInit_InitGrid_InitControl(New Unique.Utilities.ModelState(ListActionKey), True)
+        If Not InitForm_DoInit(ListActionKey, DisplayOptionForForm.ToString()) Then Return False
         If m_lastViewLoaded IsNot Nothing Then DoViewGrouping(m_lastViewLoaded)
         Return grdPickList.LoadException Is Nothing
+    End Function
+
+    ''' <summary>Loads the list action for the form's display option (its DisplayOptionForForm as text); the same list for every option by default.</summary>
+    Protected Overridable Overloads Function InitForm_DoInit(ByVal listActionKey As String, ByVal displayOption As String) As Boolean
+        Return InitForm_DoInit(listActionKey)
+    End Function
+
+    ''' <summary>Loads the list action; False when it could not be loaded.</summary>
+    Protected Overridable Overloads Function InitForm_DoInit(ByVal listActionKey As String) As Boolean
+        Return InitForm_DoInit_InitGrid(listActionKey)
+    End Function
+
+    ''' <summary>Gives the grid the list action and loads its rows; a form may narrow the list with search criteria first.</summary>
+    Protected Overridable Function InitForm_DoInit_InitGrid(ByVal listActionKey As String) As Boolean
+        InitForm_DoInit_InitGrid_InitControl(New Unique.Utilities.ModelState(listActionKey), True)
+        Return True
     End Function
 
     ''' <summary>Gives the grid the list ModelState; loadDataOnInit loads the rows now.</summary>
@@ -258,7 +274,7 @@ Public Class CAIRSMenuListForm
     ''' <summary>The new, open and delete actions of the settings, then the custom action groups.</summary>
     Public Overrides Sub SetDefaultActions()
         With m_Settings.ActionItems
-            SetDefaultActions_Add(.InsertBegin)
+            If AddSupported Then SetDefaultActions_Add(.InsertBegin)
             SetDefaultActions_Add(.SelectRecord)
             SetDefaultActions_Add(.Delete)
             For Each group In .CustomActionGroups
@@ -317,10 +333,25 @@ Public Class CAIRSMenuListForm
         End Get
     End Property
 
+    ''' <summary>
+    ''' The limits a menu view of this list over the given schema gets from the user's security
+    ''' (ownership, work center); Nothing when the list puts no limit on its records.
+    ''' </summary>
+    Public Overridable Function GetMenuSecurityMetadata(ByVal schemaKey As String) As List(Of Unique.Meta.Menu.SecurityMenuLimitAssociation)
+        Return Nothing
+    End Function
+
+    ''' <summary>Whether the list offers adding a record: its settings name an insert action the user may run.</summary>
+    Public Overridable ReadOnly Property AddSupported As Boolean
+        Get
+            Dim key As String = MenuListHelper.KeyOf(m_Settings.ActionItems.InsertBegin)
+            Return key <> String.Empty AndAlso Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed(key)
+        End Get
+    End Property
+
     ''' <summary>The Add New button of the main window creates a record of this list's kind, when the user may.</summary>
     Public Overrides Function NewRecordManager() As CAIRSMenuActionHelper
-        Dim key As String = MenuListHelper.KeyOf(m_Settings.ActionItems.InsertBegin)
-        If key = String.Empty OrElse Not Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed(key) Then Return New CAIRSMenuActionHelper()
+        If Not AddSupported Then Return New CAIRSMenuActionHelper()
         Return New CAIRSMenuActionHelper(m_Settings.BannerImage, If(m_Settings.Caption, Me.Text), AddressOf CreateNewRecord)
     End Function
 
@@ -361,6 +392,13 @@ Public Class CAIRSMenuListForm
 
     Protected Function SelectedGuid() As Guid
         Return SelectedGuidInRow(SelectedRow())
+    End Function
+
+    ''' <summary>The key of the record in a row: its GUID for GUID keys, else the key field's value (Nothing when the row has none).</summary>
+    Public Overridable Function SelectedPrimaryKeyValueInRow(ByVal row As UltraGridRow) As Object
+        If row Is Nothing OrElse PrimaryKeyFieldName = String.Empty OrElse Not row.Band.Columns.Exists(PrimaryKeyFieldName) Then Return Nothing
+        If PrimaryKeyIsGuid Then Return SelectedGuidInRow(row)
+        Return row.Cells(PrimaryKeyFieldName).Value
     End Function
 
     ''' <summary>The edit window of this list's records; it reloads the list after a save.</summary>
@@ -409,6 +447,15 @@ Public Class CAIRSMenuListForm
 
     ''' <summary>Deletes the selected record.</summary>
     Public Overrides Sub DeleteSelectedRecord()
+        If Not PrimaryKeyIsGuid Then
+            Dim recordValue As Object = SelectedPrimaryKeyValueInRow(SelectedRow())
+            If recordValue Is Nothing OrElse recordValue Is DBNull.Value Then
+                DisplayMessage.ShowMessage("Please select a record to delete.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            ExecuteDeleteRecord(recordValue, Me, True)
+            Exit Sub
+        End If
         Dim recordGuid As Guid = SelectedGuid()
         If recordGuid = Guid.Empty Then
             DisplayMessage.ShowMessage("Please select a record to delete.", MsgBoxStyle.Information)
@@ -422,7 +469,16 @@ Public Class CAIRSMenuListForm
     ''' loaded with the kind's Select action and sent back deleted with its Delete action; the list
     ''' then reloads. The edit window deletes through this too.
     ''' </summary>
-    Protected Overridable Function ExecuteDeleteRecord(ByVal recordGuid As Guid, ByVal ownerForm As Form, Optional ByVal showWarning As Boolean = True) As Boolean
+    ''' <summary>Lets a list add what its delete action needs to the delete ModelState (GUID and DataSet are set) before it is sent.</summary>
+    Protected Overridable Sub BeforeDeleteModelTransfer(ByVal modState As Unique.Utilities.ModelState)
+    End Sub
+
+    ''' <summary>Deletes a record by the key value of its row (SelectedPrimaryKeyValueInRow); a GUID key is deleted as above.</summary>
+    Protected Overridable Overloads Function ExecuteDeleteRecord(ByVal recordValue As Object, ByVal ownerForm As Form, Optional ByVal showWarning As Boolean = True) As Boolean
+        Return ExecuteDeleteRecord(Unique.Utilities.GuidHelper.ObjectToGuid(recordValue), ownerForm, showWarning)
+    End Function
+
+    Protected Overridable Overloads Function ExecuteDeleteRecord(ByVal recordGuid As Guid, ByVal ownerForm As Form, Optional ByVal showWarning As Boolean = True) As Boolean
         Dim deleteKey As String = MenuListHelper.KeyOf(m_Settings.ActionItems.Delete)
         Dim selectKey As String = MenuListHelper.KeyOf(m_Settings.ActionItems.SelectRecord)
         If deleteKey = String.Empty OrElse selectKey = String.Empty Then
@@ -442,7 +498,9 @@ Public Class CAIRSMenuListForm
         record.Tables(0).Rows(0).Delete()
 
         Dim deleteModel As New Unique.Utilities.ModelState(deleteKey)
+        deleteModel.HashTable("GUID") = recordGuid
         deleteModel.HashTable("DataSet") = record.GetChanges()
+        BeforeDeleteModelTransfer(deleteModel)
         If Not WinController.TransferControl(deleteModel, ownerForm, True) Then Return False
         Callback_Execute()
         Return True

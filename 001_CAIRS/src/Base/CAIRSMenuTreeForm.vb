@@ -83,7 +83,23 @@ Public Class CAIRSMenuTreeForm
 
     ''' <summary>Loads the form's list action.</summary>
     Protected Overrides Function InitForm() As Boolean
-        Return InitForm(CreateTreeController_DetermineListAction(ListActionKey))
+        Return InitForm_DoInit(DetermineListActionForView(), DisplayOptionForForm.ToString())
+    End Function
+
+    ''' <summary>The list action of the view shown: the basic lookup view's own, else the one the view determines.</summary>
+    Private Function DetermineListActionForView() As String
+        If m_lastViewLoaded = mc_BasicViewKey Then Return GetListActionForBasicView()
+        Return CreateTreeController_DetermineListAction(ListActionKey)
+    End Function
+
+    ''' <summary>The list action the basic lookup view loads (the form's list by default).</summary>
+    Protected Overridable Function GetListActionForBasicView() As String
+        Return ListActionKey
+    End Function
+
+    ''' <summary>A tree form loads the list action into its tree.</summary>
+    Protected Overrides Function InitForm_DoInit(ByVal listActionKey As String) As Boolean
+        Return InitForm(listActionKey)
     End Function
 
     ''' <summary>Loads this list action into the tree (a view may show another list of the same records).</summary>
@@ -150,7 +166,7 @@ Public Class CAIRSMenuTreeForm
     End Sub
 
     ''' <summary>Passes the columns a summary view groups by to the list action.</summary>
-    Protected Overridable Sub LoadTreeData_AddGroupByFieldKey(ByVal customSearch As List(Of UniqueModelStateItem))
+    Public Overridable Sub LoadTreeData_AddGroupByFieldKey(ByVal customSearch As List(Of UniqueModelStateItem))
         Dim columns As String = grdPickList.GetGroupByColumnKeys()
         If Not String.IsNullOrEmpty(columns) Then customSearch.Add(UniqueModelStateItem.CreateForConstant("GroupByFields", columns))
     End Sub
@@ -188,7 +204,7 @@ Public Class CAIRSMenuTreeForm
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
         Dim previous As String = m_lastViewLoaded
         m_lastViewLoaded = columnName
-        Dim listKey As String = CreateTreeController_DetermineListAction(ListActionKey)
+        Dim listKey As String = DetermineListActionForView()
         If m_treeController Is Nothing OrElse listKey <> m_currentListActionKey OrElse (previous = mc_BasicViewKey) <> (columnName = mc_BasicViewKey) OrElse (previous = mc_DefaultCustomGroupByViewName) <> (columnName = mc_DefaultCustomGroupByViewName) Then
             InitForm(listKey)
         Else

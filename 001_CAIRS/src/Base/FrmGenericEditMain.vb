@@ -107,6 +107,27 @@ Partial Public Class FrmGenericEditMain
     ''' <summary>The schema key the window's field metadata and reports are kept under.</summary>
     Public Property PrimarySchemaMetadataKey As String
 
+    ''' <summary>The site of the record this window was opened under (set by the window that opens it).</summary>
+    Public Property ParentSiteGUID As Guid
+
+    ''' <summary>
+    ''' The site chosen on the record being edited, for the records added under it (accounts,
+    ''' equipment); a window whose record names no site gives Guid.Empty, and callers then use
+    ''' ParentSiteGUID.
+    ''' </summary>
+    Friend Overridable ReadOnly Property SiteGuidSelected As Guid
+        Get
+            Return Guid.Empty
+        End Get
+    End Property
+
+    ''' <summary>The organization chosen on the record being edited (Guid.Empty when its record names none).</summary>
+    Friend Overridable ReadOnly Property OrganizationGuidSelected As Guid
+        Get
+            Return Guid.Empty
+        End Get
+    End Property
+
 #End Region
 
 #Region "Show"
@@ -298,12 +319,25 @@ Partial Public Class FrmGenericEditMain
     Protected Overridable Function SaveAll_AfterSave(ByRef formWillCloseAfterSuccessfulSave As Boolean) As Boolean
         m_detailRecordGUID = m_frmDetails.GuidFieldValue
         InitCallBack()
+        RaiseFormDataUpdatedEvent(Me)
         If formWillCloseAfterSuccessfulSave Then
             m_closingAfterSave = True
             Me.Close()
         End If
         Return True
     End Function
+
+    ''' <summary>Listens to the data updates of a form the window shows (a tab's list or details form).</summary>
+    Protected Sub AddFormUpdatedHandlerForTabForm(ByVal frm As CAIRSBaseForm)
+        If frm Is Nothing Then Exit Sub
+        RemoveHandler frm.FormDataUpdated, AddressOf SubformDataUpdatedHandler
+        AddHandler frm.FormDataUpdated, AddressOf SubformDataUpdatedHandler
+    End Sub
+
+    ''' <summary>A form the window shows updated its data: the window tells the forms listening to it.</summary>
+    Protected Overridable Sub SubformDataUpdatedHandler(ByVal sender As Object)
+        RaiseFormDataUpdatedEvent(Me)
+    End Sub
 
     ''' <summary>Saves the record and opens a new one in its place.</summary>
     Protected Overridable Sub SaveThenNew()

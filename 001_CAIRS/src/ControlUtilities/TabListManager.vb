@@ -9,7 +9,7 @@ Public Class TabListManager
     Private WithEvents amcPreview As CAIRS.AddModifyDisplayControl
 
     Protected m_frmDetails As FrmGenericEditDetails
-    Private WithEvents m_frmTab As CAIRS.Utilities.CAIRSDetailsFormBase
+    Private WithEvents m_frmTab As CAIRS.CAIRSDetailsFormBase
     Private m_amcDetails As CAIRS.AddModifyDisplayControl
     Protected m_settings As CAIRS.CAIRSDetailsListForm.TabListHelper
     Private m_searchGuid As Guid
@@ -32,7 +32,7 @@ Public Class TabListManager
         Initialize(frm, settings)
     End Sub
 
-    Public Sub New(ByVal frm As CAIRS.Utilities.CAIRSDetailsFormBase, ByVal settings As CAIRS.CAIRSDetailsListForm.TabListHelper, Optional ByVal existingGridControl As GridControl = Nothing, Optional ByVal existingGridSearchControl As GridSearchControl = Nothing)
+    Public Sub New(ByVal frm As CAIRS.CAIRSDetailsFormBase, ByVal settings As CAIRS.CAIRSDetailsListForm.TabListHelper, Optional ByVal existingGridControl As GridControl = Nothing, Optional ByVal existingGridSearchControl As GridSearchControl = Nothing)
         If Not existingGridControl Is Nothing Then
             m_ControlsProvidedByForm = True
             Me.GridSearchControl1 = existingGridSearchControl
@@ -98,7 +98,7 @@ Public Class TabListManager
         frm.ResumeLayout(False)
     End Sub
 
-    Private Sub Initialize(ByVal frm As CAIRS.Utilities.CAIRSDetailsFormBase, ByVal settings As CAIRSDetailsListForm.TabListHelper)
+    Private Sub Initialize(ByVal frm As CAIRS.CAIRSDetailsFormBase, ByVal settings As CAIRSDetailsListForm.TabListHelper)
         ' Controls supplied by the form are neither created nor laid out here. ManageResizeEvent
         ' also skips them.
         If m_ControlsProvidedByForm Then
@@ -155,7 +155,7 @@ Public Class TabListManager
         End Get
     End Property
 
-    Public ReadOnly Property FrmTab As CAIRS.Utilities.CAIRSDetailsFormBase
+    Public ReadOnly Property FrmTab As CAIRS.CAIRSDetailsFormBase
         Get
             Return m_frmTab
         End Get

@@ -390,7 +390,7 @@ Namespace UICore
                     OnMonitoringComplete(serviceManagerStatus)
 
                 ' Suspended keeps polling until the status changes.
-                Case Unique.DTO.Table.ServiceManagerLogging.StatusOption.Suspended
+                Case Unique.DTO.Table.ServiceManagerLogging.StatusOption.Paused
                     UpdateProgress("Process paused.  Execution will not resume until the next scheduled time.")
                     WaitForServiceToFinish(modelCES)
 
@@ -398,7 +398,7 @@ Namespace UICore
                 Case Unique.DTO.Table.ServiceManagerLogging.StatusOption.Disabled
                     ManageExceptionIfAny(New UniqueException("Process disabled.  Unable to run process."))
 
-                Case Unique.DTO.Table.ServiceManagerLogging.StatusOption.InProgress
+                Case Unique.DTO.Table.ServiceManagerLogging.StatusOption.Processing
                     UpdateProgress(serviceManagerStatus)
                     WaitForServiceToFinish(modelCES)
 

@@ -1,5 +1,7 @@
 Imports Unique.CAIRS.Common.VendorMediaHelper
 Imports Unique.Base.Core.Enumerations
+Imports Unique.CAIRS
+Imports ModelState = Unique.Utilities.ModelState
 
 Namespace VendorMediaUICode
 ''' <summary>

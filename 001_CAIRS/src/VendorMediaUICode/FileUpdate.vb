@@ -15,7 +15,7 @@ Public Class FileUpdate
         WinController.TransferControlNoUI(ms)
     End Sub
 
-    Public Shared Sub DoUpdateWithNewStatus(ByVal [file] As DTOBasic, ByVal newStatus As DTO.Table.VendorInvoiceImportFile.Status)
+    Public Shared Sub DoUpdateWithNewStatus(ByVal [file] As DTOBasic, ByVal newStatus As Unique.DTO.Table.VendorInvoiceImportFile.Status)
         ' Changes the caller's DTO before the update, so the new status stays on the object even
         ' if the update fails.
         [file].Status = newStatus

@@ -40,6 +40,38 @@ Namespace Exceptions
     End Class
 
     ''' <summary>
+    ''' Raised by a dispatch over action keys (or their special part) that has no branch for the key given.
+    ''' </summary>
+    <Serializable()>
+    Public Class KeyNotImplementedException
+        Inherits WelbeNexException
+
+        Public Sub New(ByVal key As String)
+            MyBase.New("The key, " & key & ", is not implemented.")
+        End Sub
+
+        Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Raised when the user's profile gives no privilege on a display that is asked for.
+    ''' </summary>
+    <Serializable()>
+    Public Class DisplayPermissionException
+        Inherits WelbeNexException
+
+        Public Sub New(ByVal displayKey As String)
+            MyBase.New("You do not have permission to view the display " & displayKey & ".")
+        End Sub
+
+        Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' Raised when a record that must exist is not found.
     ''' </summary>
     <Serializable()>

@@ -12,6 +12,8 @@ using Unique.Meta.Util;
 using Unique.SwitchAPI;
 using Unique.Utilities;
 using Unique.Utilities.Progress;
+using Switch = Unique.Lib.Model.Display.Switch;
+using SwitchSettingsCisco = Unique.Lib.Model.Display.SwitchSettingsCisco;
 
 namespace Unique.CAIRS.Repairs
 {
@@ -65,7 +67,7 @@ namespace Unique.CAIRS.Repairs
             {
                 // The unboxing cast throws if Switch_Type is not stored as a byte, for example
                 // when it is DBNull.
-                if ((byte) switchRow["Switch_Type"] != (byte) SwitchType.CiscoCallManager)
+                if ((byte) switchRow["Switch_Type"] != (byte) Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager)
                 {
                     continue;
                 }

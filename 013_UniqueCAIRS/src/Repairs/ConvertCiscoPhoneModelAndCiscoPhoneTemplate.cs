@@ -12,6 +12,7 @@ using Unique.SwitchAPI;
 using Unique.SwitchAPI.Cisco;
 using Unique.Utilities;
 using Unique.Utilities.Progress;
+using CiscoPhone = Unique.Lib.Model.Display.CiscoPhone;
 
 namespace Unique.CAIRS.Repairs
 {

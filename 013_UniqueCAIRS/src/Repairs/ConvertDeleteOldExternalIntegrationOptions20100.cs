@@ -32,10 +32,10 @@ namespace Unique.CAIRS.Repairs
             // parameter values changed per call.
             using (var cm = new DeleteMetadataCommand())
             {
-                delCount += cm.Delete("SPBillingCalls", SystemMetadataCategory.SpExternalIntegration);
-                delCount += cm.Delete("SPBillingCharges", SystemMetadataCategory.SpExternalIntegration);
-                delCount += cm.Delete("SPExpectedBillingCalls", SystemMetadataCategory.SpExternalIntegration);
-                delCount += cm.Delete("SPExpectedBillingCharges", SystemMetadataCategory.SpExternalIntegration);
+                delCount += cm.Delete("SPBillingCalls", SystemMetadataCategory.ExternalIntegration);
+                delCount += cm.Delete("SPBillingCharges", SystemMetadataCategory.ExternalIntegration);
+                delCount += cm.Delete("SPExpectedBillingCalls", SystemMetadataCategory.ExternalIntegration);
+                delCount += cm.Delete("SPExpectedBillingCharges", SystemMetadataCategory.ExternalIntegration);
             }
             // The count reports rows deleted. A key that is already gone adds 0.
             @params.Progress.UpdateProgressMessage($"{delCount} old metadata records deleted.");

@@ -15,6 +15,9 @@ Namespace CAIRSCore
             CodeOnly = 1
             CustomOnly = 2
             AdminCustomOnly = 3 'always load but need to check permissions to 
+            CacheThenLoad = 4
+            LoadOnly = 5
+            CacheOnly = 6
         End Enum
 
         Private m_loadOption As DisplayLoadOption

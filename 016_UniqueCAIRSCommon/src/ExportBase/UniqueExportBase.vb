@@ -243,6 +243,28 @@ Namespace ExportBase
             SingleBand
             ExpandedData
             MultipleFiles
+            ''' <summary>No export option: one file, like every value but MultipleFiles.</summary>
+            None = 4
+            ''' <summary>
+            ''' The options the client's export forms and ExportableObject (001) and the billing exports
+            ''' (018) name, appended in the order below; UniqueExportBase itself writes one file for each.
+            ''' </summary>
+            OneRecord = 5
+            FlatList = 6
+            ExpandedList = 7
+            Standard = 8
+            AllLevels = 9
+            TopLevel = 10
+            OnePerFolder = 11
+            ExpandedOnly = 12
+            AllLevelsTopLevelFirst = 13
+            ExportBoth = 14
+            DetailOnly = 15
+            ExportOnlyExpandedBands = 16
+            SpreadOverMultiple = 17
+            XLS = 18
+            Printout = 19
+            PerformActionOut = 20
         End Enum
 
         Public Property XMLWriter() As System.Xml.XmlTextWriter

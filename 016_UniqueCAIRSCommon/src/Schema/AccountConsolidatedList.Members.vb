@@ -1,20 +1,10 @@
-' Gap file: members that the classes of AccountConsolidatedList.vb use and that none of their parts declares: the
-' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
-' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
-' table the other schema classes' foreign keys to User.Fields.GUID name).
+' Gap file: members that the classes of AccountConsolidatedList.vb use and that none of their parts declares:
+' the name of their view (their field collection is BaseAccountConsolidation's).
 
 Namespace Schema
     Partial Class View
         Partial Class AccountConsolidatedList
             Public Const ViewNameShared As String = "AccountConsolidatedList"
-        End Class
-    End Class
-End Namespace
-
-Namespace Schema
-    Partial Class View
-        Partial Class AccountConsolidatedList
-            Private m_DbFields As DBFieldCollection
         End Class
     End Class
 End Namespace

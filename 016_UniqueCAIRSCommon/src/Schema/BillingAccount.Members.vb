@@ -15,5 +15,37 @@ Namespace Schema
             Email = 5
             Folder = 6
         End Enum
+        ''' <summary>
+        ''' Account status as stored (Byte) in the status tables; the stored values are those of
+        ''' DTO.Table.BillingAccount.Status. Open/Suspend/Reopen (client) name the same values;
+        ''' NotStarted, Frozen, Rotation and Memorial_Mark (bill execution) were appended.
+        ''' </summary>
+        Public Enum Status As Byte
+            Active = 0
+            Open = 0
+            Suspended = 1
+            Suspend = 1
+            Closed = 2
+            Reopened = 3
+            Reopen = 3
+            NotStarted = 4
+            Frozen = 5
+            Rotation = 6
+            Memorial_Mark = 7
+        End Enum
+
+        ''' <summary>
+        ''' Mail/email delivery preference of an account (Mail_Delivery_Preference,
+        ''' EMail_Delivery_Preference), stored values as DTO.Table.BillingAccount.DeliveryOption:
+        ''' sending to the owner is the entire bill, emailing the owner is the notification only.
+        ''' </summary>
+        Public Enum DeliveryOption As Byte
+            Entire_Bill = 0
+            Send_to_the_Account_Owner_ = 0
+            Notification_Only = 1
+            Email_to_the_Account_Owner_ = 1
+            None = 2
+            Do_Not_Send_the_Bill = 2
+        End Enum
     End Class
 End Namespace

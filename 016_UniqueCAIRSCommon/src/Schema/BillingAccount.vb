@@ -99,6 +99,8 @@ Namespace Schema
             Unofficial = 0
             Official = 1
             Phone = 7
+            prepaid
+            postpaid
         End Enum
 
         ''' <summary>

@@ -84,7 +84,7 @@ Namespace Schema
 
                     'SELECT NUMBER OF PATHS IN GROUP FOR EACH BUILDING
                     selectQuery.Append(ADOMod.SQLInnerJoin(Grouping.ViewName, Grouping.Fn(BuildingFillPercentage_Group.Fields.ConnectionGUID), _
-                                                          Total.ViewName, Total.Fn(BuildingFillPercentage_Total.Fields.ConnectionGUID)))
+                                                          Total.ViewName, Total.Fn(BuildingFillPercentage_Total.Fields.ConnectionGUID), True))
 
                     selectQuery.Append([AND])
 

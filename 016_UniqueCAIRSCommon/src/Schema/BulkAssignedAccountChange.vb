@@ -48,7 +48,7 @@ Namespace Schema
 					sqlQueryText.Append(FROM)
 					' Inner join: assignments with no account row are dropped. An assignment with
 					' several account rows gives one row per account row.
-					sqlQueryText.Append(SQLInnerJoin(cBilledAssignment.TableName, cBilledAssignment.Fn(cBilledAssignment.Fields.GUID), cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.BilledAssignmentGUID)))
+					sqlQueryText.Append(SQLInnerJoin(cBilledAssignment.TableName, cBilledAssignment.Fn(cBilledAssignment.Fields.GUID), cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.BilledAssignmentGUID), True))
 					' History is matched by billing account only, so history written under other
 					' assignments on the same account also counts toward Bill_To_Date. The left
 					' outer join keeps accounts with no history, and their Bill_To_Date is null.

@@ -42,7 +42,6 @@ Namespace Schema
             Return m_DbFields
         End Function
 
-        Private m_DbFields As DBFieldCollection
         ''' <summary>
         ''' The collection is built on first access and then cached. Later calls return the same
         ''' instance.

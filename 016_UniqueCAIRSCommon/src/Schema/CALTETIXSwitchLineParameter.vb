@@ -55,7 +55,6 @@ Namespace Schema
             End Get
         End Property
 
-        Private m_DbFields As DBFieldCollection
 
         'A table can have multiple fields that are marked as unique.
         Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints

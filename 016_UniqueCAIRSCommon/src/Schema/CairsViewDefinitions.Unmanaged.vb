@@ -30,7 +30,7 @@ Namespace Schema
                     sSQL.Append(_NumberPlanListing.TableName)
                     sSQL.Append(".*")
                     sSQL.Append(FROM)
-                    sSQL.Append(Utilities.ADOMod.SQLLeftOuterJoin(_NumberPlanListing.TableName, _NumberPlanListing.Fn(NumberPlanListing.Fields.GUID), _DirectoryLine.TableName, _DirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID)))
+                    sSQL.Append(Utilities.ADOMod.SQLLeftOuterJoin(_NumberPlanListing.TableName, _NumberPlanListing.Fn(NumberPlanListing.Fields.GUID), _DirectoryLine.TableName, _DirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID), True))
                     sSQL.Append(WHERE)
                     sSQL.Append(_DirectoryLine.Fn(DirectoryLine.Fields.GUID, IncludeTableInName:=True))
                     sSQL.Append(" IS NULL")
@@ -127,7 +127,7 @@ Namespace Schema
                     Next
 
                     sSQL.Append(FROM)
-                    sSQL.Append(Utilities.ADOMod.SQLLeftOuterJoin(availableNumbersView.ViewName, availableNumbersView.Fn(NumberPlanListing.Fields.NumberPlanGUID), switchAssociationTable.TableName, switchAssociationTable.Fn(NumberPlanSwitchAssociation.Fields.NumberPlanGUID)))
+                    sSQL.Append(Utilities.ADOMod.SQLLeftOuterJoin(availableNumbersView.ViewName, availableNumbersView.Fn(NumberPlanListing.Fields.NumberPlanGUID), switchAssociationTable.TableName, switchAssociationTable.Fn(NumberPlanSwitchAssociation.Fields.NumberPlanGUID), True))
                     sSQL.Append(WHERE)
                     sSQL.Append(switchAssociationTable.Fn(NumberPlanSwitchAssociation.Fields.SwitchGUID, True))
                     sSQL.Append("=")

@@ -91,14 +91,14 @@ Namespace Schema
                     ' Because this is an inner join, a member row without its group contributes no
                     ' intercom columns.
                     Results.Append(SQLInnerJoin(Igm.TableName, Igm.Fn(IntercomGroupMember.Fields.IntercomGroupGUID),
-                                                Ig.TableName, Ig.Fn(IntercomGroup.Fields.GUID)))
+                                                Ig.TableName, Ig.Fn(IntercomGroup.Fields.GUID), True))
 
                     ' The ON clause for this right outer join is appended last, after the call
                     ' pickup join is closed.
                     Results.Append(RIGHTOUTERJOIN & Sbd.ViewName & " LEFT OUTER JOIN ")
 
                     Results.Append(SQLInnerJoin(Cpgm.TableName, Cpgm.Fn(CallPickUpGroupMember.Fields.CallPickUpGroupGUID),
-                                                Cpg.TableName, Cpg.Fn(CallPickUpGroup.Fields.GUID)))
+                                                Cpg.TableName, Cpg.Fn(CallPickUpGroup.Fields.GUID), True))
                     ' Closes the left outer join. The details view must expose a column named
                     ' after the member table plus "GUID".
                     Results.Append(SQLOn(Sbd.ViewName, Cpgm.TableName & "GUID",

@@ -298,7 +298,7 @@ Namespace Schema
                     ' The totals are built from the group view grouped by ConnectionGUID, so each
                     ' group row has a total row to join to.
                     selectQuery.Append(ADOMod.SQLInnerJoin(Grouping.ViewName, Grouping.Fn(ConnectionFillPercentage_Group.Fields.ConnectionGUID), _
-                                                          Total.ViewName, Total.Fn(ConnectionFillPercentage_Total.Fields.ConnectionGUID)))
+                                                          Total.ViewName, Total.Fn(ConnectionFillPercentage_Total.Fields.ConnectionGUID), True))
 
                     ' There is no GROUP BY: one output row per group row.
                     Return selectQuery.ToString()

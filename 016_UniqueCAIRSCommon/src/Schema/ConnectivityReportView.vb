@@ -125,7 +125,7 @@ Partial Public Class View
             Next_Connection
             Next_Path
             CLLI
-            SetGuid
+            SetGUID
             InventoryModuleGuid
             Set_Guid
             Circuit_Guid
@@ -137,6 +137,18 @@ Partial Public Class View
             Terminal_Position
             Path_Position
             Site
+            CircuitGUID
+            Building
+            Terminal
+            Connection
+            DedicatedPlant
+            Path
+            Floor
+            Room
+            Jack
+            Connectivity_Misc_1
+            Connectivity_Misc_2
+            Connectivity_Misc_3
         End Enum
     End Class
 End Class

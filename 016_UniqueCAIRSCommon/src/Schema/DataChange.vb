@@ -31,6 +31,9 @@ Namespace Schema
             Delete_Table
             Rename_Table
             Delete_View
+            AddField
+            UpdateIndex
+            ChangeIndex
         End Enum
 
 #Region "Variables"

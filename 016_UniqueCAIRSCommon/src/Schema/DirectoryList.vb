@@ -135,7 +135,7 @@ Namespace Schema
 
                     Results.Append(FROM)
 
-                    Results.Append(SQLInnerJoin(Setb.TableName, Setb.Fn(SetButton.Fields.SetGUID), Sm.TableName, Sm.Fn(SetMain.Fields.GUID)))
+                    Results.Append(SQLInnerJoin(Setb.TableName, Setb.Fn(SetButton.Fields.SetGUID), Sm.TableName, Sm.Fn(SetMain.Fields.GUID), True))
                     Results.Append(SQLInnerJoin(Sm.TableName, Sm.Fn(SetMain.Fields.GUID), Asm.TableName, Asm.Fn(Assignment.Fields.SetGUID), False))
                     ' Nested join: the first ON pairs DirectoryLine with its properties, and the
                     ' second attaches that pair to the set button. Only buttons with a directory

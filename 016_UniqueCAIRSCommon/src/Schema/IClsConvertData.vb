@@ -13,13 +13,23 @@ Public Interface IClsConvertData
     ReadOnly Property SkipThisConversion() As Boolean
 
     ''' <summary>
-    ''' Values follow declaration order, 0 to 2. Reordering the members changes any value stored or
+    ''' Values follow declaration order, 0 to 12. Reordering the members changes any value stored or
     ''' compared as a number.
     ''' </summary>
     Enum RunBeforeOption
         AfterTableAndViewCreation
         AfterDiscrepancyChanges
         BeforeDiscrepancyChanges
+        AfterHistoryConverted
+        Always
+        OnlyBefore
+        OnlyAfter
+        AfterDataUpdated
+        RunAfterSetup
+        AfterAppConfig
+        BeforeContentLoad
+        BeforeTableRecreate
+        AfterDbMergeXmlUpdate
     End Enum
     ReadOnly Property RunBeforeSetting() As RunBeforeOption
 

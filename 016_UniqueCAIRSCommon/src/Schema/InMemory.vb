@@ -555,6 +555,7 @@ Public Class InMemory
             Note
             Creation_Date
             Version
+            DisplayOrder
         End Enum
         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim objMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -586,6 +587,7 @@ Public Class InMemory
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Note.ToString, False, GetType(String), , , , , , "Optional form caption, which helps to locate the particular XML entry in the text editor."))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Creation_Date.ToString, False, GetType(DateTime), , , , , , "The date on which the video was created."))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Version.ToString, False, GetType(String), , , , , , "Software version."))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.DisplayOrder.ToString, False, GetType(Integer), , , , , , "Position of the link among the links of its form."))
 
             Return m_DbFields
         End Function

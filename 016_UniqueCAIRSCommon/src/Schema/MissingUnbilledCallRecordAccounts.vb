@@ -64,7 +64,7 @@ Namespace Schema
                 str.Append(FROM)
                 ' A left join keeps call records whose site is missing, with their site columns
                 ' NULL.
-                str.Append(ADOMod.SqlLeftOuterJoin(bar.TableName, bar.Fn(CallRecord.Fields.SiteGUID), bax.TableName, bax.Fn(Site.Fields.GUID)))
+                str.Append(ADOMod.SqlLeftOuterJoin(bar.TableName, bar.Fn(CallRecord.Fields.SiteGUID), bax.TableName, bax.Fn(Site.Fields.GUID), True))
             End Sub
 
             Private Sub AddOuterWhereClause(str As StringBuilder)
@@ -147,7 +147,7 @@ Namespace Schema
                 str.Append(FROM)
                 ' The inner join means an assignment only matches if it has at least one
                 ' BilledAssignmentAccounts row.
-                str.Append(ADOMod.SqlInnerJoin(bar.TableName, bar.Fn(BilledAssignment.Fields.GUID), bax.TableName, bax.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID)))
+                str.Append(ADOMod.SqlInnerJoin(bar.TableName, bar.Fn(BilledAssignment.Fields.GUID), bax.TableName, bax.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID), True))
             End Sub
 
 

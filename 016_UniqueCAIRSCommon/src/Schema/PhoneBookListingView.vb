@@ -363,7 +363,7 @@ Partial Public Class View
                 ' out of the result entirely.
                 rtn.Append(Utilities.ADOMod.SQLInnerJoin(siteTable.TableName, siteTable.Fn(Site.Fields.GUID), _
                     sitePathTable.ViewName, _
-                        siteTable.Fn(Site.Fields.GUID)))
+                        siteTable.Fn(Site.Fields.GUID), True))
                 Return rtn.ToString
             End Get
         End Property

@@ -30,8 +30,8 @@ Partial Public Class PreventiveMaintenanceJobAS5300Assoc
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobAS5300Assoc.Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobAS5300Assoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the PreventiveMaintenanceJob table."))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobAS5300Assoc.Fields.AS5300Guid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the LandRadio table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobAS5300Assoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the PreventiveMaintenanceJob table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobAS5300Assoc.Fields.AS5300Guid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the LandRadio table."))
 
         Return m_DbFields
 

@@ -30,8 +30,8 @@ Partial Public Class PreventiveMaintenanceJobCiscoAssoc
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobCiscoAssoc.Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobCiscoAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the PreventiveMaintenanceJob table."))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobCiscoAssoc.Fields.CiscoGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the CiscoPhone table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobCiscoAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the PreventiveMaintenanceJob table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobCiscoAssoc.Fields.CiscoGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the CiscoPhone table."))
 
         Return m_DbFields
 

@@ -30,8 +30,8 @@ Partial Public Class PreventiveMaintenanceJobGeneralTaskAssoc
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobGeneralTaskAssoc.Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobGeneralTaskAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the PreventiveMaintenanceJob table."))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobGeneralTaskAssoc.Fields.GeneralTaskGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the GeneralTaskMain table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobGeneralTaskAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the PreventiveMaintenanceJob table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobGeneralTaskAssoc.Fields.GeneralTaskGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the GeneralTaskMain table."))
 
         Return m_DbFields
 

@@ -30,8 +30,8 @@ Partial Public Class PreventiveMaintenanceJobHardwareAssoc
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobHardwareAssoc.Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobHardwareAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the PreventiveMaintenanceJob table."))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobHardwareAssoc.Fields.HardwareGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the Hardware table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobHardwareAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the PreventiveMaintenanceJob table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobHardwareAssoc.Fields.HardwareGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the Hardware table."))
 
         Return m_DbFields
 

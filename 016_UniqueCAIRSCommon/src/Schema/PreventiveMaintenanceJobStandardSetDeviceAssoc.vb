@@ -33,8 +33,8 @@ Partial Public Class PreventiveMaintenanceJobStandardSetDeviceAssoc
         m_DbFields = New DBFieldCollection
 
         m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobStandardSetDeviceAssoc.Fields.GUID.ToString, True, GetType(Guid)))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobStandardSetDeviceAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the PreventiveMaintenanceJob table."))
-        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobStandardSetDeviceAssoc.Fields.StandardSetDeviceGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , , "Relates to the StandardSetDevice table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobStandardSetDeviceAssoc.Fields.PreventiveMaintenanceJobGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the PreventiveMaintenanceJob table."))
+        m_DbFields.Add(New DBField(TableName, PreventiveMaintenanceJobStandardSetDeviceAssoc.Fields.StandardSetDeviceGuid.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.Zeros, , , , "Relates to the StandardSetDevice table."))
 
         Return m_DbFields
 

@@ -105,6 +105,8 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.Limit_By_Ownership.ToString, True, GetType(Boolean), 0, DbFieldDefault.NotNullNoDefault, Nothing, Nothing, Nothing, "Provides information regarding the limit By Ownership."))
 
 			m_DbFields.Add(New DBField(TableName, Fields.Disabled.ToString, True, GetType(Boolean), 0, DbFieldDefault.NotNullNoDefault, Nothing, Nothing, Nothing, "The current user cannot access the system if TRUE."))
+			' Set False for the profiles the database creator adds (CAIRSDBDefaults.CreateProfileIfMissing).
+			m_DbFields.Add(New DBField(TableName, Fields.Custom_Profile.ToString, True, GetType(Boolean), 0, DbFieldDefault.boolean_False))
 
 			Return m_DbFields
 		End Function
@@ -115,6 +117,7 @@ Namespace Schema
 			Description
 			Limit_By_Ownership
 			Disabled
+			Custom_Profile
 		End Enum
 
 

@@ -67,7 +67,7 @@ Namespace Schema
 					' These inner joins drop any set without an assigned port, or whose port has
 					' no port group. Such sets never show up here, even when they have no
 					' directory line.
-					returnString.Append(SQLInnerJoin(sch_PortAssigned.ViewName, sch_PortAssigned.Fn(PortDetail.Fields.GUID), sch_SetMain.TableName, sch_SetMain.Fn(SetMain.Fields.PortGUID)))
+					returnString.Append(SQLInnerJoin(sch_PortAssigned.ViewName, sch_PortAssigned.Fn(PortDetail.Fields.GUID), sch_SetMain.TableName, sch_SetMain.Fn(SetMain.Fields.PortGUID), True))
 					returnString.Append(SQLInnerJoin(sch_PortAssigned.ViewName, sch_PortAssigned.Fn(PortDetail.Fields.PortGroupGUID), sch_PortGroup.TableName, sch_PortGroup.Fn(PortGroup.Fields.GUID)))
 					returnString.Append(SQLLeftOuterJoin(sch_SetMain.TableName, sch_SetMain.Fn(SetMain.Fields.GUID), sch_DirectoryLine.ViewName, sch_DirectoryLine.Fn(View.SetMainToDirectoryLine.Fields.SetMainGUID)))
 					' The left outer join plus this IS NULL test keeps only sets with no row in

@@ -196,7 +196,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
             ' The switch link is declared on the field itself, so the foreign key is also set up
             ' in CreateForeignKeyConstraints.
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , , Switch.GUIDRelationship(), , , , "Needed to link cairs.net to the UM8700 through a switch record."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , , Switch.GUIDRelationship(), , , "Needed to link cairs.net to the UM8700 through a switch record."))
             ' Stored as a string of up to 10 characters so that leading zeros survive, for example
             ' "0042" on a system with a mailbox length of 4.
             m_DbFields.Add(New DBField(TableName, Fields.Mailbox_Number.ToString, True, GetType(String), 10, , , , , "Relates to MBID in the UM8700 Voicemail System.  API Description:  Mailboxes must be of the system mailbox length, with leading zeros if necessary. Use CXMailboxDefaults to determine the system mailbox length (returned as MailboxIDLength). System mailbox length is always between 2 and 10 digits."))

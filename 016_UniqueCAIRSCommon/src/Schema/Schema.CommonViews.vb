@@ -117,12 +117,12 @@ Partial Public Class View
 
                 ' RMSubscribers is inner joined to SubscriberMain, so association rows whose
                 ' subscriber no longer exists are dropped.
-                sb.Append(SQLInnerJoin(rms.TableName, rms.Fn(RMSubscribers.Fields.SubscriberGUID), sub1.TableName, sub1.Fn(SubscriberMain.Fields.GUID)))
+                sb.Append(SQLInnerJoin(rms.TableName, rms.Fn(RMSubscribers.Fields.SubscriberGUID), sub1.TableName, sub1.Fn(SubscriberMain.Fields.GUID), True))
                 sb.Append(RIGHTOUTERJOIN)
                 ' Site right outer join ResourceManagerMain keeps resource managers that have no
                 ' site. The outer RIGHT OUTER JOIN then keeps every resource manager even with no
                 ' subscribers, leaving subscriber columns null.
-                sb.Append(SQLRightOuterJoin(stemp.TableName, stemp.Fn(Site.Fields.ResourceManagerGUID), rm.TableName, rm.Fn(ResourceManagerMain.Fields.GUID)))
+                sb.Append(SQLRightOuterJoin(stemp.TableName, stemp.Fn(Site.Fields.ResourceManagerGUID), rm.TableName, rm.Fn(ResourceManagerMain.Fields.GUID), True))
                 sb.Append([ON])
                 ' A resource manager with several sites repeats each of its subscribers once per
                 ' site.
@@ -215,7 +215,7 @@ Partial Public Class View
                 ' several TCO and several RM associations appears once per combination, for
                 ' example 2 TCOs and 3 RMs give 6 rows.
                 sb.Append(
-                    SQLLeftOuterJoin(schSMain.TableName, schSMain.Fn(SubscriberMain.Fields.GUID), schTCOSubs.TableName, schTCOSubs.Fn(TCOSubscribers.Fields.SubscriberGUID)))
+                    SQLLeftOuterJoin(schSMain.TableName, schSMain.Fn(SubscriberMain.Fields.GUID), schTCOSubs.TableName, schTCOSubs.Fn(TCOSubscribers.Fields.SubscriberGUID), True))
                 sb.Append(
                     SQLLeftOuterJoin(schSMain.TableName, schSMain.Fn(SubscriberMain.Fields.GUID), schRMSubs.TableName, schRMSubs.Fn(RMSubscribers.Fields.SubscriberGUID), False))
 
@@ -321,7 +321,7 @@ Partial Public Class View
                 ' Left join on OrganizationGUID keeps subscribers with no organization TCO
                 ' association; TCOGuidResolved is then null. An organization with several
                 ' OrgTCOAssoc rows repeats the subscriber once per row.
-                sb.Append(SQLLeftOuterJoin(schSub.TableName, schSub.Fn(SubscriberMain.Fields.OrganizationGUID), schOrgTCO.TableName, schOrgTCO.Fn(OrgTCOAssoc.Fields.OrgGUID)))
+                sb.Append(SQLLeftOuterJoin(schSub.TableName, schSub.Fn(SubscriberMain.Fields.OrganizationGUID), schOrgTCO.TableName, schOrgTCO.Fn(OrgTCOAssoc.Fields.OrgGUID), True))
                 Return sb.ToString
             End Get
         End Property
@@ -443,12 +443,12 @@ Partial Public Class View
                 ' whose TCOGuid matches a TCO appears even if no ticket uses it, with null ticket
                 ' columns.
                 sb.Append(SQLInnerJoin(schTicketMain.TableName, schTicketMain.Fn(TollTicketMain.Fields.GUID),
-                schControlNumbAssigned.TableName, schControlNumbAssigned.Fn(ControlNumbersAssigned.Fields.TTMainGUID)))
+                schControlNumbAssigned.TableName, schControlNumbAssigned.Fn(ControlNumbersAssigned.Fields.TTMainGUID), True))
                 sb.Append(RIGHTOUTERJOIN)
                 ' Inner join: a control number whose TCOGuid matches no TCOMain row is dropped
                 ' from the view.
                 sb.Append(SQLInnerJoin(schTiketControlnum.TableName, schTiketControlnum.Fn(TollTicketControlNumbers.Fields.TCOGuid),
-                schTCO.TableName, schTCO.Fn(TCOMain.Fields.GUID)))
+                schTCO.TableName, schTCO.Fn(TCOMain.Fields.GUID), True))
                 ' This ON belongs to the right outer join above and links an assignment to its
                 ' control number.
                 sb.Append([ON])
@@ -574,7 +574,7 @@ Partial Public Class View
                 sb.Append(FROM)
                 ' Inner join: a subscriber whose SiteGUID matches no Site row is left out of this
                 ' view entirely, not just given a null commanding officer.
-                sb.Append(SQLInnerJoin(schSiteStaging.TableName, schSiteStaging.Fn(Site.Fields.GUID), schSub.ViewName, schSub.Fn(SubscriberMain.Fields.SiteGUID)))
+                sb.Append(SQLInnerJoin(schSiteStaging.TableName, schSiteStaging.Fn(Site.Fields.GUID), schSub.ViewName, schSub.Fn(SubscriberMain.Fields.SiteGUID), True))
                 ' Left join on OrganizationGUID keeps subscribers with no organization; the
                 ' organization branch of the CASE is then null and falls through.
                 sb.Append(SQLLeftOuterJoin(schSub.ViewName, schSub.Fn(SubscriberMain.Fields.OrganizationGUID), schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID), False))

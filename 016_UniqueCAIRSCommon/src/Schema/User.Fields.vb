@@ -34,6 +34,9 @@ Namespace Schema
             File_Attachment_Permission
             Note_Permission
             Note_Category_Permission
+            Activation_Status
+            Delegate_Password
+            Enterprise_User
         End Enum
         Public Enum ExtraFields
             None

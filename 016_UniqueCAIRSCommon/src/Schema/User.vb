@@ -130,6 +130,10 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Schema.User.Fields.File_Attachment_Permission.ToString, False, GetType(Byte), , DbFieldDefault.Custom, , , , "Determines the level of permission the user has to file attachments for notes and other records.", , New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.User.FilePermission))))
             m_DbFields.Add(New DBField(TableName, Schema.User.Fields.Note_Permission.ToString, False, GetType(Byte), , DbFieldDefault.Custom, , , , "Determines the level of permission the user has to notes.", , New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.User.NotePermission))))
             m_DbFields.Add(New DBField(TableName, Schema.User.Fields.Note_Category_Permission.ToString, False, GetType(Byte), , DbFieldDefault.Custom, , , , "Determines the level of permission the user has to note categories.", , New DBField.DropdownManagerClass(GetType(Unique.DTO.Table.User.NoteCategoryPermission))))
+            ' The flags the database creator's default user sets (CAIRSDBDefaults.CreateUserIfMissing).
+            m_DbFields.Add(New DBField(TableName, Schema.User.Fields.Activation_Status.ToString, True, GetType(Boolean), , DbFieldDefault.boolean_False))
+            m_DbFields.Add(New DBField(TableName, Schema.User.Fields.Delegate_Password.ToString, True, GetType(Boolean), , DbFieldDefault.boolean_False))
+            m_DbFields.Add(New DBField(TableName, Schema.User.Fields.Enterprise_User.ToString, True, GetType(Boolean), , DbFieldDefault.boolean_False))
 
 
             Return m_DbFields

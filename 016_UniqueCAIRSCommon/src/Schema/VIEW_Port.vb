@@ -51,7 +51,7 @@ Namespace Schema
                     memoString.Append(FROM)
                     ' The FROM part joins passthrough devices to sites on SiteGUID. It is an inner
                     ' join, so a device whose SiteGUID matches no site is not in the view.
-                    memoString.Append(ADOMod.SQLInnerJoin(pd.TableName, pd.Fn(PassthroughDevice.Fields.SiteGUID), s.TableName, s.Fn(Site.Fields.GUID)))
+                    memoString.Append(ADOMod.SQLInnerJoin(pd.TableName, pd.Fn(PassthroughDevice.Fields.SiteGUID), s.TableName, s.Fn(Site.Fields.GUID), True))
                     Return memoString.ToString
                 End Get
             End Property
@@ -190,7 +190,7 @@ Namespace Schema
                     Dim spno As New PrimaryNumberOnSet 'Used to determine which records are assigned, use the view which gives sites to consider only the same site numbers
                     ' The inner join keeps only ports that some SetMain row points to. It yields
                     ' one row per such SetMain row, so a port used by two sets appears twice.
-                    str.Append(ADOMod.SQLInnerJoin(pd.TableName, pd.Fn(PortDetail.Fields.GUID), sm.TableName, sm.Fn(SetMain.Fields.PortGUID)))
+                    str.Append(ADOMod.SQLInnerJoin(pd.TableName, pd.Fn(PortDetail.Fields.GUID), sm.TableName, sm.Fn(SetMain.Fields.PortGUID), True))
                     ' This is a LEFT OUTER JOIN, so sets without an entry in PrimaryNumberOnSet
                     ' are still listed, with a null Primary_Number. The PrimaryNumberOnSet view
                     ' must exist before this view is created.

@@ -34,10 +34,10 @@ Namespace Schema
         Public Const TblName As String = "VendorInvoice"
 
         ''' <summary>
-        ''' This collection is shared by every instance, so the field list is built once and then
-        ''' reused by every VendorInvoice object.
+        ''' Each instance builds its own field list: views rename the fields they take from it
+        ''' (DBFieldCollection.Add sets NameInView), which must not reach other instances.
         ''' </summary>
-        Private Shared m_DbFields As DBFieldCollection
+        Private m_DbFields As DBFieldCollection
 
         ''' <summary>
         ''' Each member's name is used as a column name through ToString. Renaming a member renames

@@ -53,7 +53,7 @@ Partial Public Class View
                 sb.Append(FROM)
                 ' This is an inner join from button GUID to SetButtonGUID, so buttons with no
                 ' feature records are left out.
-                sb.Append(Unique.Utilities.ADOMod.SQLInnerJoin(btn.TableName, btn.Fn(SetButton.Fields.GUID, False), plb.TableName, plb.Fn(SetButtonFeatures.Fields.SetButtonGUID, False)))
+                sb.Append(Unique.Utilities.ADOMod.SQLInnerJoin(btn.TableName, btn.Fn(SetButton.Fields.GUID, False), plb.TableName, plb.Fn(SetButtonFeatures.Fields.SetButtonGUID, False), True))
 
                 Return sb.ToString
             End Get

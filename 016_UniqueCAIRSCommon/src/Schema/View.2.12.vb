@@ -28,7 +28,7 @@ Partial Public Class View
                 sb.Append(FROM)
 
                 ' Add the inner joins
-                sb.Append(SQLInnerJoin(tcosubscriberschema.TableName, tcosubscriberschema.Fn(TCOSubscribers.Fields.SubscriberGUID), subscriberschema.TableName, subscriberschema.Fn(SubscriberMain.Fields.GUID)))
+                sb.Append(SQLInnerJoin(tcosubscriberschema.TableName, tcosubscriberschema.Fn(TCOSubscribers.Fields.SubscriberGUID), subscriberschema.TableName, subscriberschema.Fn(SubscriberMain.Fields.GUID), True))
 
                 ' Add the RIGHT OUTER JOIN
                 sb.Append(SQLRightOuterJoin(tcosubscriberschema.TableName, tcosubscriberschema.Fn(TCOSubscribers.Fields.TCOGUID), tcoschema.TableName, tcoschema.Fn(TCOMain.Fields.GUID)))

@@ -69,7 +69,7 @@ Partial Public Class View
                 ' Inner joins drop any one-time charge without a billed history row, or whose
                 ' history has no billing account.
                 stm.Append(ADOMod.SQLInnerJoin(bh.TableName, bh.Fn(BilledHistory.Fields.GUID), blitem.TableName,
-                                               blitem.Fn(EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID)))
+                                               blitem.Fn(EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID), True))
                 stm.Append(ADOMod.SQLInnerJoin(bh.TableName, bh.Fn(BilledHistory.Fields.BillingAccountGUID), bao.TableName, bao.Fn(BillingAccount.Fields.GUID)))
 
                 ' UNION ALL matches columns by position, so both loops walk ViewFields in the same
@@ -103,7 +103,7 @@ Partial Public Class View
                 ' Same join chain as the first branch, with the recurring table in place of the
                 ' one-time table.
                 stm.Append(ADOMod.SQLInnerJoin(bh.TableName, bh.Fn(BilledHistory.Fields.GUID), reoriginal.TableName,
-                                               reoriginal.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID)))
+                                               reoriginal.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), True))
                 stm.Append(ADOMod.SQLInnerJoin(bh.TableName, bh.Fn(BilledHistory.Fields.BillingAccountGUID), bao.TableName, bao.Fn(BillingAccount.Fields.GUID)))
 
                 Return stm.ToString
@@ -250,7 +250,7 @@ Partial Public Class View
 
                 ' Items without a billed assignment are dropped; the second branch uses the same
                 ' inner join.
-                stm.Append(ADOMod.SQLInnerJoin(eqsai.TableName, eqsai.Fn(EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID), ba.TableName, ba.Fn(BilledAssignment.Fields.GUID)))
+                stm.Append(ADOMod.SQLInnerJoin(eqsai.TableName, eqsai.Fn(EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID), ba.TableName, ba.Fn(BilledAssignment.Fields.GUID), True))
 
                 'only past all assigned items for Services and ProcurementItem
                 stm.Append(ClsDatabaseView.WHERE)
@@ -607,7 +607,7 @@ Partial Public Class View
 
                 ' The inner join supplies the bill dates and BillingAccountGUID; a recurring row
                 ' without a billed history row is dropped.
-                stm.Append(ADOMod.SQLInnerJoin(eqsb.TableName, eqsb.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), bh.TableName, bh.Fn(BilledHistory.Fields.GUID)))
+                stm.Append(ADOMod.SQLInnerJoin(eqsb.TableName, eqsb.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), bh.TableName, bh.Fn(BilledHistory.Fields.GUID), True))
 
                 stm.Append(ClsDatabaseView.WHERE)
                 ' Qualified because the filter runs over two joined tables.
@@ -729,7 +729,7 @@ Partial Public Class View
 
                 ' Same join as the recurring variant, over the one-time table; one-time rows
                 ' without a billed history row are dropped.
-                stm.Append(ADOMod.SQLInnerJoin(eqsb.TableName, eqsb.Fn(EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID), bh.TableName, bh.Fn(BilledHistory.Fields.GUID)))
+                stm.Append(ADOMod.SQLInnerJoin(eqsb.TableName, eqsb.Fn(EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID), bh.TableName, bh.Fn(BilledHistory.Fields.GUID), True))
 
                 stm.Append(ClsDatabaseView.WHERE)
                 ' Qualified because the filter runs over two joined tables.

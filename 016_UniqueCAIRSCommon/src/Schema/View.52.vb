@@ -81,7 +81,7 @@ Partial Public Class View
                 strSQL.Append(ADOMod.SQLInnerJoin(schBilledAssign.TableName,
                                                   schBilledAssign.Fn(BilledAssignment.Fields.GUID),
                                                   schBilledAccounts.TableName,
-                                                  schBilledAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID)))
+                                                  schBilledAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID), True))
 
 
                 strSQL.Append(WHERE)

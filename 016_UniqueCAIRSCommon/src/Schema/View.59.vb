@@ -139,14 +139,14 @@ Namespace Schema
                     ' The FROM clause joins tables in a fixed order. The order in which the outer
                     ' joins are appended decides which rows survive when a side has no match.
                     sb.Append(FROM)
-                    sb.Append(SQLInnerJoin(myCrossPath.TableName, myCrossPath.Fn(CrossPath.Fields.CrossConnectGUID), myCrossConnect.TableName, myCrossConnect.Fn(CrossConnect.Fields.GUID)))
+                    sb.Append(SQLInnerJoin(myCrossPath.TableName, myCrossPath.Fn(CrossPath.Fields.CrossConnectGUID), myCrossConnect.TableName, myCrossConnect.Fn(CrossConnect.Fields.GUID), True))
                     sb.Append(SQLLeftOuterJoin(myCrossConnect.TableName, myCrossConnect.Fn(CrossConnect.Fields.GUID), CrossJack.TableName, CrossJack.Fn(CrossJack.Fields.CrossConnectGUID)))
                     sb.Append(SQLLeftOuterJoin(myCrossConnect.TableName, myCrossConnect.Fn(CrossConnect.Fields.AssignmentGUID), myAssignmentList.ViewName, myAssignmentList.Fn(AssignmentList.Fields.GUID)))
                     ' The right outer join keeps every connection path that passes the inner join
                     ' to its group, even when no cross path points to it. For such paths the
                     ' cross-connect, jack and assignment columns come back null.
                     sb.Append(RIGHTOUTERJOIN)
-                    sb.Append(SQLInnerJoin(myConnectionPath.TableName, myConnectionPath.Fn(ConnectionPath.Fields.ConnectionGroupGUID), myconnectionGroup.TableName, myconnectionGroup.Fn(ConnectionGroup.Fields.GUID)))
+                    sb.Append(SQLInnerJoin(myConnectionPath.TableName, myConnectionPath.Fn(ConnectionPath.Fields.ConnectionGroupGUID), myconnectionGroup.TableName, myconnectionGroup.Fn(ConnectionGroup.Fields.GUID), True))
                     ' This ON clause belongs to the right outer join above, not to the nested
                     ' inner join. Moving it or adding a join between them changes which side is
                     ' kept.
@@ -156,7 +156,7 @@ Namespace Schema
                     sb.Append(" LEFT OUTER JOIN ")
                     ' Terminal and multiple are inner joined first, so a multiple with no matching
                     ' terminal never reaches the outer join.
-                    sb.Append(SQLInnerJoin(myTerminal.TableName, myTerminal.Fn(Terminal.Fields.GUID), myConnectionMultiple.TableName, myConnectionMultiple.Fn(ConnectionMultiple.Fields.TerminalGUID)))
+                    sb.Append(SQLInnerJoin(myTerminal.TableName, myTerminal.Fn(Terminal.Fields.GUID), myConnectionMultiple.TableName, myConnectionMultiple.Fn(ConnectionMultiple.Fields.TerminalGUID), True))
                     sb.Append(SQLOn(myConnectionPath.TableName, myConnectionPath.Fn(ConnectionPath.Fields.GUID), myConnectionMultiple.TableName, myConnectionMultiple.Fn(ConnectionMultiple.Fields.ConnectionPathGUID)))
                     Return sb.ToString
                 End Get

@@ -181,7 +181,7 @@ Namespace Schema
           strQuery.Append(" else " & objCountField.NameInView & " end")
           ' A left outer join keeps every e-mail log, including those with no attachments. An
           ' inner join here would silently drop them from the view.
-          strQuery.Append(FROM) : strQuery.Append(SQLLeftOuterJoin(objEmailLogging.TableName, objEmailLogging.Fn(EmailLogging.Fields.GUID), objEmailAttachmentCount.ViewName, objEmailAttachmentCount.Fn(EmailAttachmentCount.Fields.EmailLogGuid)))
+          strQuery.Append(FROM) : strQuery.Append(SQLLeftOuterJoin(objEmailLogging.TableName, objEmailLogging.Fn(EmailLogging.Fields.GUID), objEmailAttachmentCount.ViewName, objEmailAttachmentCount.Fn(EmailAttachmentCount.Fields.EmailLogGuid), True))
 
           Return strQuery.ToString
         End Get
@@ -455,7 +455,7 @@ Namespace Schema
           strQuery.Append(CreateSelectClause(Me.ViewFields, databaseType))
           ' Inner join on the level number. An organization whose Organization_Level has no
           ' matching OrgLevel row is left out of the search.
-          strQuery.Append(FROM) : strQuery.Append(SQLInnerJoin(objOrgData.TableName, objOrgData.Fn(OrgData.Fields.Organization_Level), objOrgLevel.TableName, objOrgLevel.Fn(OrgLevel.Fields.LevelNumber)))
+          strQuery.Append(FROM) : strQuery.Append(SQLInnerJoin(objOrgData.TableName, objOrgData.Fn(OrgData.Fields.Organization_Level), objOrgLevel.TableName, objOrgLevel.Fn(OrgLevel.Fields.LevelNumber), True))
           ' Self join of OrgData from ParentGUID to GUID under the alias mc_tnOrgRenamed, so the
           ' parent organization's columns can be selected. The left outer join keeps top-level
           ' organizations that have no parent.

@@ -181,7 +181,7 @@ Namespace Schema
           SbSqlString.Append(FROM)
           ' An inner join, so a bill whose BillingAccountGUID matches no billing account row is
           ' left out of the summary entirely.
-          SbSqlString.Append(SQLInnerJoin(history.TableName, history.Fn(BilledHistory.Fields.BillingAccountGUID), account.TableName, account.Fn(BillingAccount.Fields.GUID)))
+          SbSqlString.Append(SQLInnerJoin(history.TableName, history.Fn(BilledHistory.Fields.BillingAccountGUID), account.TableName, account.Fn(BillingAccount.Fields.GUID), True))
           ' A left join keeps uncertified bills in every sum. Each bill must have at most one
           ' certify association row, because a second row would repeat that bill in every COUNT
           ' and SUM of the group.
@@ -324,7 +324,7 @@ Namespace Schema
           SbSqlString.Append(FROM)
           ' An inner join, so bills whose account row is missing never reach this view or the
           ' views built on it.
-          SbSqlString.Append(SQLInnerJoin(history.TableName, history.Fn(BilledHistory.Fields.BillingAccountGUID), account.TableName, account.Fn(BillingAccount.Fields.GUID)))
+          SbSqlString.Append(SQLInnerJoin(history.TableName, history.Fn(BilledHistory.Fields.BillingAccountGUID), account.TableName, account.Fn(BillingAccount.Fields.GUID), True))
           ' This join and the two after it are left joins. They keep bills with no certification,
           ' and bills on accounts with no subscribers, which get a NULL Site. Nothing is grouped,
           ' so a bill appears once per associated subscriber. An account with 3 subscribers gives
@@ -476,7 +476,7 @@ Namespace Schema
           query.Append(FROM)
 
           'Get total charges
-          query.Append(SQLInnerJoin(portalCharges.ViewName, portalCharges.Fn(PortalCurrentChargesTotal.Fields.BilledHistoryGUID), portalDetail.ViewName, portalDetail.Fn(BilledHistory.Fields.GUID)))
+          query.Append(SQLInnerJoin(portalCharges.ViewName, portalCharges.Fn(PortalCurrentChargesTotal.Fields.BilledHistoryGUID), portalDetail.ViewName, portalDetail.Fn(BilledHistory.Fields.GUID), True))
           'Get Account Consolidation List
           query.Append(SQLLeftOuterJoin(portalDetail.ViewName, portalDetail.Fn(BilledHistory.Fields.BillingAccountGUID), accountConsolidated.ViewName, accountConsolidated.Fn(BaseAccountConsolidation.Fields.GUID)))
 
@@ -623,7 +623,7 @@ Namespace Schema
           SbSqlString.Append(FROM)
           ' An inner join, so only bills whose account appears in AccountConsolidatedList are
           ' listed, once for each matching list row.
-          SbSqlString.Append(SQLInnerJoin(accountConsolidated.ViewName, accountConsolidated.Fn(BaseAccountConsolidation.Fields.GUID), history.TableName, history.Fn(BilledHistory.Fields.BillingAccountGUID)))
+          SbSqlString.Append(SQLInnerJoin(accountConsolidated.ViewName, accountConsolidated.Fn(BaseAccountConsolidation.Fields.GUID), history.TableName, history.Fn(BilledHistory.Fields.BillingAccountGUID), True))
 
           Return SbSqlString.ToString()
         End Get

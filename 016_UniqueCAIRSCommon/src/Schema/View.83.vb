@@ -157,6 +157,9 @@ Namespace Schema
                 PrimaryExtension
                 BFTN
                 Channel
+                Features
+                SetButtonFeatures_CAIRS
+                SetButtonBFTN_CAIRS
             End Enum
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties

@@ -113,13 +113,13 @@ Partial Public Class View
                 strSQL.Append(FROM)
                 ' Inner join: a subscriber whose SiteGUID matches no Site row is left out of the
                 ' view entirely.
-                strSQL.Append(SQLInnerJoin(siteData.TableName, siteData.Fn(Site.Fields.GUID), sub1.TableName, sub1.Fn(SubscriberMain.Fields.SiteGUID)))
+                strSQL.Append(SQLInnerJoin(siteData.TableName, siteData.Fn(Site.Fields.GUID), sub1.TableName, sub1.Fn(SubscriberMain.Fields.SiteGUID), True))
                 ' The billing account and its association are inner joined to each other, and that
                 ' pair is outer joined to the subscriber through the ON below. A subscriber with
                 ' no billing account still returns one row with a null BillingAccountGUID. One
                 ' with several accounts returns one row per account.
                 strSQL.Append(" LEFT OUTER JOIN ")
-                strSQL.Append(SQLInnerJoin(account1.TableName, account1.Fn(BillingAccount.Fields.GUID), baccount.TableName, baccount.Fn(BillingAccountSubscriberAssoc.Fields.BillingAccountGUID)))
+                strSQL.Append(SQLInnerJoin(account1.TableName, account1.Fn(BillingAccount.Fields.GUID), baccount.TableName, baccount.Fn(BillingAccountSubscriberAssoc.Fields.BillingAccountGUID), True))
                 strSQL.Append([ON])
                 strSQL.Append(SQLCompareFieldExpr(sub1.Fn(SubscriberMain.Fields.GUID, True), baccount.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID, True)))
                 ' Outer join, so a subscriber without a matching organization is kept with null

@@ -43,7 +43,7 @@ Partial Public Class View
                 sb.Append(FROM)
 
                 ' Add the LEFT OUTER JOINs
-                sb.Append(SQLLeftOuterJoin(qschema.RecordLocking.TableName, qschema.RecordLocking.Fn(RecordLocking.Fields.UserGUID), qschema.User.TableName, qschema.User.Fn(UserLookup.Fields.GUID)))
+                sb.Append(SQLLeftOuterJoin(qschema.RecordLocking.TableName, qschema.RecordLocking.Fn(RecordLocking.Fields.UserGUID), qschema.User.TableName, qschema.User.Fn(UserLookup.Fields.GUID), True))
 
                 Return sb.ToString
 

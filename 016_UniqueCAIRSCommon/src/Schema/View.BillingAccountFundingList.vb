@@ -96,7 +96,7 @@ Namespace Schema
                     ' repeats once for each subscriber association its account has.
                     sb.Append(SQLRightOuterJoin(mySubscriber.TableName, mySubscriber.Fn(SubscriberMain.Fields.GUID), myBillingAccountSubscriberAssoc.TableName, myBillingAccountSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID), True))
                     sb.Append(RIGHTOUTERJOIN)
-                    sb.Append(SQLInnerJoin(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.BillingAccountGUID), myBillingAccount.TableName, myBillingAccount.Fn(BillingAccount.Fields.GUID)))
+                    sb.Append(SQLInnerJoin(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.BillingAccountGUID), myBillingAccount.TableName, myBillingAccount.Fn(BillingAccount.Fields.GUID), True))
                     sb.Append([ON])
                     sb.Append(SQLCompareFieldExpr(myBillingAccountSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.BillingAccountGUID, True), myFunding.Fn(BillingAccountFunding.Fields.BillingAccountGUID, True)))
                     ' Type, location, method and user are left joins, so a payment missing any of

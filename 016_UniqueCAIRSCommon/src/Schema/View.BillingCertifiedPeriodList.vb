@@ -99,7 +99,7 @@ Namespace Schema
                         ' The inner join drops bill history rows with no cycle plan. The left join
                         ' keeps bills with no certification row.
                         .Append(SQLInnerJoin(myBillHistory.TableName, myBillHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID), _
-                                             myCyclePlan.TableName, myCyclePlan.Fn(BillingCyclePlan.Fields.GUID)))
+                                             myCyclePlan.TableName, myCyclePlan.Fn(BillingCyclePlan.Fields.GUID), True))
 
                         .Append(SQLLeftOuterJoin(myBillHistory.TableName, myBillHistory.Fn(BilledHistory.Fields.GUID), _
                                                  myBillHistoryAssoc.TableName, myBillHistoryAssoc.Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID)))

@@ -262,7 +262,7 @@ Namespace Schema
                     sb.Append(CreateSelectClause(Me.ViewFields, databaseType))
                     sb.Append(FROM)
                     sb.Append(Utilities.ADOMod.SQLInnerJoin(fWACP.TableName, _
-                                                      fWACP.Fn(WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID), fTF.TableName, fTF.Fn(WorkFlowTimeFrame.Fields.WorkFlowGUID)))
+                                                      fWACP.Fn(WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID), fTF.TableName, fTF.Fn(WorkFlowTimeFrame.Fields.WorkFlowGUID), True))
 
                     Return sb.ToString
                 End Get

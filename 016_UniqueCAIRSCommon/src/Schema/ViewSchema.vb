@@ -269,7 +269,7 @@ Partial Public Class View
                 Dim sch1 = New ConnectionGroup()
                 Dim sch2 = New ConnectionPath()
                 sb.Append(FROM)
-                sb.Append(ADOMod.SQLInnerJoin(sch1.TableName, sch1.Fn(ConnectionGroup.Fields.GUID), sch2.TableName, sch2.Fn(ConnectionPath.Fields.ConnectionGroupGUID)))
+                sb.Append(ADOMod.SQLInnerJoin(sch1.TableName, sch1.Fn(ConnectionGroup.Fields.GUID), sch2.TableName, sch2.Fn(ConnectionPath.Fields.ConnectionGroupGUID), True))
                 sb.Append(CreateGroupByClause(ViewFields, databaseType))
                 Return sb.ToString()
             End Get
@@ -354,7 +354,7 @@ Partial Public Class View
                 sb.Append(FROM)
                 ' This is a left join, so groups with no paths are still listed, with NULL
                 ' Start_Path and End_Path.
-                sb.Append(ADOMod.SQLLeftOuterJoin(schCG.TableName, schCG.Fn(ConnectionGroup.Fields.GUID), schConPathRange.ViewName, schConPathRange.Fn(ConnectionGroupPathRange.Fields.GUID)))
+                sb.Append(ADOMod.SQLLeftOuterJoin(schCG.TableName, schCG.Fn(ConnectionGroup.Fields.GUID), schConPathRange.ViewName, schConPathRange.Fn(ConnectionGroupPathRange.Fields.GUID), True))
 
                 Return sb.ToString()
             End Get

@@ -52,7 +52,7 @@ Partial Public Class View
                 sb.Append(FROM)
                 ' Inner join: a work project whose SiteGUID matches no site is left out of the
                 ' view entirely, rather than shown with NULL site data.
-                sb.Append(SQLInnerJoin(work.TableName, work.Fn(WorkProject.Fields.SiteGUID), site.TableName, site.Fn(Table.Site.Fields.GUID)))
+                sb.Append(SQLInnerJoin(work.TableName, work.Fn(WorkProject.Fields.SiteGUID), site.TableName, site.Fn(Table.Site.Fields.GUID), True))
 
                 ' Left outer joins keep work projects with no subscriber or no organization; those
                 ' columns come back NULL.

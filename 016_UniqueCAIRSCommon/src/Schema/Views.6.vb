@@ -201,7 +201,7 @@ Partial Public Class View
                 ' The first branch lists a group once for each associated site other than its own
                 ' SiteGUID. The second branch adds the group's own site, so an association that
                 ' repeats the home site does not produce a duplicate row.
-                sb.Append(SQLInnerJoin(schConnectionGroup.TableName, schConnectionGroup.Fn(ConnectionGroup.Fields.GUID, False), schConnectionGroupSiteAssoc.TableName, schConnectionGroupSiteAssoc.Fn(ConnectionGroupSiteAssoc.Fields.ConnectionGroupGUID, False)))
+                sb.Append(SQLInnerJoin(schConnectionGroup.TableName, schConnectionGroup.Fn(ConnectionGroup.Fields.GUID, False), schConnectionGroupSiteAssoc.TableName, schConnectionGroupSiteAssoc.Fn(ConnectionGroupSiteAssoc.Fields.ConnectionGroupGUID, False), True))
                 sb.Append([AND])
                 sb.Append(schConnectionGroup.Fn(ConnectionGroup.Fields.SiteGUID))
                 sb.Append(" <> ")
@@ -346,7 +346,7 @@ Partial Public Class View
                 sb.Append(FROM)
                 ' The inner join to Site drops union rows whose SiteGUID has no Site record. A
                 ' group with two extra sites therefore gives up to three rows, one for each site.
-                sb.Append(SQLInnerJoin(schUnion.ViewName, schUnion.Fn(View.ConnectionGroupUnionSite.Fields.SiteGUID), schSite.TableName, schSite.Fn(Site.Fields.GUID, False)))
+                sb.Append(SQLInnerJoin(schUnion.ViewName, schUnion.Fn(View.ConnectionGroupUnionSite.Fields.SiteGUID), schSite.TableName, schSite.Fn(Site.Fields.GUID, False), True))
                 Return sb.ToString
             End Get
         End Property
@@ -460,7 +460,7 @@ Partial Public Class View
                 ' The joins are nested. Each ON clause appended below closes the innermost join
                 ' that is still open, so the ON order must stay the reverse of the join order or
                 ' the SQL will not parse.
-                sb.Append(SQLInnerJoin(schConnection.TableName, schConnection.Fn(ConnectionGroup.Fields.GUID, False), schPath.TableName, schPath.Fn(ConnectionPath.Fields.ConnectionGroupGUID, False)))
+                sb.Append(SQLInnerJoin(schConnection.TableName, schConnection.Fn(ConnectionGroup.Fields.GUID, False), schPath.TableName, schPath.Fn(ConnectionPath.Fields.ConnectionGroupGUID, False), True))
                 ' The LEFT OUTER JOIN keeps every path of the connection, including paths with no
                 ' cross path. Those rows have NULL cross-connect columns and get a Status of
                 ' 'Bad', 'Reserved' or 'Spare'.
@@ -470,13 +470,13 @@ Partial Public Class View
                 ' the assignment view, so Directory_Number, Circuit_Name and Port are NULL on
                 ' those rows.
                 sb.Append(RIGHTOUTERJOIN)
-                sb.Append(SQLInnerJoin(schTerminal.TableName, schTerminal.Fn(Terminal.Fields.GUID, False), schMultiple.TableName, schMultiple.Fn(ConnectionMultiple.Fields.TerminalGUID, False)))
+                sb.Append(SQLInnerJoin(schTerminal.TableName, schTerminal.Fn(Terminal.Fields.GUID, False), schMultiple.TableName, schMultiple.Fn(ConnectionMultiple.Fields.TerminalGUID, False), True))
                 sb.Append(INNERJOIN)
                 sb.Append(schBuilding.TableName)
                 sb.Append(INNERJOIN)
                 sb.Append(schCrossConnect.TableName)
                 sb.Append(INNERJOIN)
-                sb.Append(SQLInnerJoin(schCrossPath.TableName, schCrossPath.Fn(CrossPath.Fields.CrossTerminalGUID, False), schCrossTerminal.TableName, schCrossTerminal.Fn(CrossTerminal.Fields.GUID, False)))
+                sb.Append(SQLInnerJoin(schCrossPath.TableName, schCrossPath.Fn(CrossPath.Fields.CrossTerminalGUID, False), schCrossTerminal.TableName, schCrossTerminal.Fn(CrossTerminal.Fields.GUID, False), True))
                 ' This closes the CrossPath/CrossTerminal join to CrossConnect. The next two ONs
                 ' close Building and ConnectionMultiple.
                 sb.Append([ON])

@@ -70,7 +70,7 @@ Partial Public Class View
                 Dim m As New SwitchFeatureCode
                 ' This is a left outer join, so a feature with no code still gives one row, with
                 ' null code columns. A feature with three codes gives three rows.
-                strSQL.Append(ADOMod.SQLLeftOuterJoin(Switch.TableName, Switch.Fn(SwitchFeature.Fields.GUID), m.TableName, m.Fn(SwitchFeatureCode.Fields.Feature_GUID)))
+                strSQL.Append(ADOMod.SQLLeftOuterJoin(Switch.TableName, Switch.Fn(SwitchFeature.Fields.GUID), m.TableName, m.Fn(SwitchFeatureCode.Fields.Feature_GUID), True))
 
                 Return strSQL.ToString
             End Get

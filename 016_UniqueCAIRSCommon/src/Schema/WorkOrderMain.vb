@@ -339,6 +339,7 @@ Namespace Schema
 		Public Enum CurrentStatus
 			Open
 			Closed
+			None
 		End Enum
 
 		Public Shared Function DropdownManagerForCurrentStatus() As DBField.DropdownManagerClass

@@ -587,7 +587,7 @@ Partial Public Class View
 
         strSQL.Append(FROM)
         ' setmain inner join setbutton
-        strSQL.Append(ADOMod.SQLInnerJoin(setbuttontable.TableName, setbuttontable.Fn(SetButton.Fields.SetGUID), setmaintable.TableName, setmaintable.Fn(SetMain.Fields.GUID)))
+        strSQL.Append(ADOMod.SQLInnerJoin(setbuttontable.TableName, setbuttontable.Fn(SetButton.Fields.SetGUID), setmaintable.TableName, setmaintable.Fn(SetMain.Fields.GUID), True))
         ' setbutton inner join directoryline
         strSQL.Append(ADOMod.SQLInnerJoin(setbuttontable.TableName, setbuttontable.Fn(SetButton.Fields.GUID), directorylinetable.TableName, directorylinetable.Fn(DirectoryLine.Fields.SetButtonGUID), False))
         ' setmain left outer join port detail

@@ -56,7 +56,7 @@ Namespace CustomReport
         Public Shared Function GetBuilder(ByVal p_systemID As SystemID, ByVal p_currencySymbol As String) As ReportBuilder
             ' Only work orders have a builder; any other system throws.
             Select Case p_systemID
-                Case SystemID.WorkOrder
+                Case SystemID.Orders_And_Troubles
                     Return New Instance.WorkOrder.Builder(p_currencySymbol)
                 Case Else
                     Throw New ApplicationException("No report builder exists for system, " & p_systemID.ToString)

@@ -122,7 +122,7 @@ Namespace TollTickets
             Return DirectCast(gcTCNS.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)
         End Function
 
-        Public Sub ReopenTollTicket(ByVal p_controlNumber As String, ByVal ControlNumberStatus As Schema.TollTicketControlNumbers.Status, ByVal TTMainGuid As Guid)
+        Public Sub ReopenTollTicket(ByVal p_controlNumber As String, ByVal ControlNumberStatus As DTO.Table.TollTicketControlNumbers.Status, ByVal TTMainGuid As Guid)
             Dim schemaTollTicketControlNumber As New Schema.TollTicketControlNumbers
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("ReopenTollTicket.UPDATE", _
             "Need to reopen the Toll Ticket, but only the Chief Operator should be able to do this!")
@@ -131,7 +131,7 @@ Namespace TollTickets
             ' name.
             gCommand.ModelState.HashTable("StatusCode") = ControlNumberStatus
             ' The GUID key is the enum name, while the number key uses the schema field name.
-            gCommand.ModelState.HashTable(Schema.ControlNumbersAssigned.Fields.Toll_Tkt_Main_GUID.ToString) = TTMainGuid
+            gCommand.ModelState.HashTable(Schema.ControlNumbersAssigned.Fields.TTMainGUID.ToString) = TTMainGuid
             Try
                 gCommand.PerformActionNow()
             Catch ex As System.Exception
@@ -139,13 +139,13 @@ Namespace TollTickets
             End Try
         End Sub
 
-        Public Sub ChangeControlNumber(ByVal p_controlNumber As String, ByVal ControlNumberStatus As Schema.TollTicketControlNumbers.Status, ByVal TTMainGUID As Guid)
+        Public Sub ChangeControlNumber(ByVal p_controlNumber As String, ByVal ControlNumberStatus As DTO.Table.TollTicketControlNumbers.Status, ByVal TTMainGUID As Guid)
             Dim schemaTollTicketControlNumber As New Schema.TollTicketControlNumbers
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.UPDATE.ChangeControlNumberStatus", _
             "Need to change the control number status; just need to!")
             gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number)) = p_controlNumber
             gCommand.ModelState.HashTable("StatusCode") = ControlNumberStatus
-            gCommand.ModelState.HashTable(Schema.ControlNumbersAssigned.Fields.Toll_Tkt_Main_GUID.ToString) = TTMainGUID
+            gCommand.ModelState.HashTable(Schema.ControlNumbersAssigned.Fields.TTMainGUID.ToString) = TTMainGUID
             Try
                 gCommand.PerformActionNow()
             Catch ex As System.Exception
@@ -227,7 +227,7 @@ Namespace TollTickets
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.UPDATE.SaveControlNumberAssignedRecord", _
             "Assign Control Number to toll ticket.")
             gCommand.ModelState.HashTable.Add(schemaTollTicketControlNumbers.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number), Me.ControlNumber)
-            gCommand.ModelState.HashTable.Add(schemaControlNumbersAssigned.Fn(Schema.ControlNumbersAssigned.Fields.Toll_Tkt_Main_GUID), p_TTMainGUID)
+            gCommand.ModelState.HashTable.Add(schemaControlNumbersAssigned.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID), p_TTMainGUID)
             Try
                 gCommand.PerformActionNow()
             Catch ex As System.Exception

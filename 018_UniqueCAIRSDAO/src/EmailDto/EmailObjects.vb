@@ -24,10 +24,10 @@ Namespace EmailDto
         Public Shared Function HasOrganization(userGuid As Guid, organizationGuid As Guid?) As Boolean
             If Not organizationGuid.HasValue Then Return False
             Dim uoa As Unique.DTO.Table.UserOrgAssociation.DTOBasic = Nothing
-            Dim queryInfo As DAOCore.DAODataCommand.ArgsBaseQueryInfo = DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
+            Dim queryInfo As CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
             queryInfo.SearchGroup.AddItemToSearch(New Utilities.Search.Item("OrgGUID", "=", organizationGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             queryInfo.SearchGroup.AddItemToSearch(New Utilities.Search.Item("UserGUID", "=", userGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
-            Using dcm As New DAOCore.DAODataCommand.StandardLoadByCriteria(Of DTO.Table.UserOrgAssociation.DTOBasic)(queryInfo)
+            Using dcm As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of DTO.Table.UserOrgAssociation.DTOBasic)(queryInfo)
                 ' Only whether a row exists matters, and the loaded association is discarded.
                 ' Returning inside Using still disposes the command.
                 Return dcm.TryLoadFirst(uoa)
@@ -38,7 +38,7 @@ Namespace EmailDto
                 ' Once a record has been loaded, it is reused for the life of this instance. Later
                 ' database changes are not seen here.
                 If _user Is Nothing Then
-                    Using dcmd As New DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.UserLookup.DTOBasic)
+                    Using dcmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.UserLookup.DTOBasic)
 
                         _user = dcmd.ForceLoadDataByGuid(_userGuid)
 
@@ -101,7 +101,7 @@ Namespace EmailDto
         Public ReadOnly Property DTO As DTO.Table.SubscriberMain.DTOBasic
             Get
                 If _subscriber Is Nothing Then
-                    Using dcmd As New DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.SubscriberMain.DTOBasic)
+                    Using dcmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadSingle(Of DTO.Table.SubscriberMain.DTOBasic)
 
                         _subscriber = dcmd.ForceLoadDataByGuid(_subGuid)
 
@@ -155,7 +155,7 @@ Namespace EmailDto
                 ' uses "System".
                 workNote.AuthorName = "Email"
 
-                Using dcmd As New DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.Note.DTOBasic)()
+                Using dcmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardInsert(Of DTO.Table.Note.DTOBasic)()
                     dcmd.Insert(workNote)
                 End Using
 
@@ -193,7 +193,7 @@ Namespace EmailDto
                 workNote.NoteDate = Date.Now
                 workNote.AuthorName = "System"
 
-                DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.Note.DTOBasic).Insert(workNote)
+                CoreBase.Root.DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.Note.DTOBasic).Insert(workNote)
 
             Catch ex As Exception
 

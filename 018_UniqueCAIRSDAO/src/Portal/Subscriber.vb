@@ -32,12 +32,12 @@ Namespace Portal
         Private Function GetSubIDFromUserNameCommand(ByVal daoHelper As DAOHelper, ByVal username As String) As DbCommand
             Dim schema As New SubscriberMain
             Dim bldr As New DAOHelper.DAOCommandBuilder(daoHelper)
-            bldr.AddRawSQLText("SELECT " & schema.Fn(SubscriberMain.Fields.SUBSCRIBER_GUID))
+            bldr.AddRawSQLText("SELECT " & schema.Fn(SubscriberMain.Fields.GUID))
             bldr.AddRawSQLText(" FROM " & schema.TableName)
             bldr.AddRawSQLText(" WHERE ")
             ' The name goes in as a String parameter, so case sensitivity follows the column's
             ' collation.
-            bldr.AddSQLExpression(schema.Fn(SubscriberMain.Fields.APPLICATION_LOGON_NAME), "=", username, System.Data.DbType.String)
+            bldr.AddSQLExpression(schema.Fn(SubscriberMain.Fields.User_Name), "=", username, System.Data.DbType.String)
             Return bldr.BuildDbCommand
         End Function
 

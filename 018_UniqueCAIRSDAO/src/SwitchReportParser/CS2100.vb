@@ -46,12 +46,12 @@ Public Class CS2100UpdateNumberPlanListingAsReserved
         sqlBuilder.AddRawSQLText(Me.Sch.TableName)
 
         sqlBuilder.AddSetClause()
-        sqlBuilder.AddSQLExpression(Me.Sch.Fn(NumberPlanListing.Fields.CS2100_Assoc_Data), "=",
+        sqlBuilder.AddSQLExpression(Me.Sch.Fn(Common.Schema.NumberPlanListing.Fields.CS2100_Assoc_Data), "=",
                                     2, DbType.Int32)
         sqlBuilder.AddWhereClause()
         ' The value returned by AddSQLExpression is kept as the index of the WHERE parameter in
         ' m_dbCommand.Parameters.
-        m_posDir = sqlBuilder.AddSQLExpression(Me.Sch.Fn(NumberPlanListing.Fields.CAIR_Flag), "=", String.Empty, DbType.String).Value
+        m_posDir = sqlBuilder.AddSQLExpression(Me.Sch.Fn(Common.Schema.NumberPlanListing.Fields.CAIR_Flag), "=", String.Empty, DbType.String).Value
     End Sub
 
     ''' <summary>

@@ -150,7 +150,7 @@ Namespace SwitchReportParser
                     result = rpt.ParseFile
 
 
-                Case Common.SwitchReports.SwitchReportNames.EWSD_FullSwitchDump
+                Case Common.SwitchReports.SwitchReportNames.EWSD_Full_Switch_Dump
 
                     Dim rpt As FullSwitchDump
 
@@ -195,15 +195,15 @@ Namespace SwitchReportParser
             Using strm As New MemoryStream(args.Report.ReportData)
                 Select Case args.SyncAction
 
-                    Case Common.Schema.SwitchSyncProject.SwitchSyncAction.Eqn
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Port
                         'data table for the eqn
                         Return ParseEQNReport(strm)
 
-                    Case Common.Schema.SwitchSyncProject.SwitchSyncAction.LoadPort
-                    Case Common.Schema.SwitchSyncProject.SwitchSyncAction.SetDevice
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Port
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Configured_Sets
                         'Data table
                         Return ParseSDNDATReport(strm)
-                    Case Common.Schema.SwitchSyncProject.SwitchSyncAction.Feature
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Feature_Key_Maps
                     Case Else
                         EventLogWriter.WriteToEventLog(String.Format("The sync action {0} is not implemented for this switch type", args.SyncAction.ToString), EventLogEntryType.Information)
                         Return Nothing
@@ -310,19 +310,19 @@ Namespace SwitchReportParser
 
 
             Dim portGroupID As String = ""
-            Dim portGroup As New SwitchLineClassCode
+            Dim portGroup As New Common.Schema.SwitchLineClassCode
             Dim dtPortGroup As New DataTable
             Dim drPortGroup As DataRow
             Dim lineClassCodeGuid As System.Guid
             Dim dataLCCGuid As System.Guid
 
-            Dim cos_itcc As New SwitchClassOfService
+            Dim cos_itcc As New Common.Schema.SwitchClassOfService
             Dim cosGuid As System.Guid
             Dim classOfService As String
             Dim dtClassOfService As New DataTable
             Dim drClassOfService As DataRow
 
-            Dim COR_itcc As New SwitchClassOfRestriction
+            Dim COR_itcc As New Common.Schema.SwitchClassOfRestriction
             Dim corGuid As System.Guid
             Dim classOfRestriction As String
             Dim dtCOR As New DataTable
@@ -374,25 +374,25 @@ Namespace SwitchReportParser
                     ' The line class code's Display text must match for this switch. Only the
                     ' first match is used.
                     Dim portGroupSearch As New Search.Group(Search.SearchOperator.And)
-                    portGroupSearch.AddItemToSearch(New Search.Item(SwitchLineClassCode.Fields.Switch.ToString, "=", m_switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
-                    portGroupSearch.AddItemToSearch(New Search.Item(SwitchLineClassCode.Fields.Display.ToString, "=", portGroupID, DbType.String, "", Search.SimpleSqlFunctionType.None))
+                    portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.SwitchGUID.ToString, "=", m_switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+                    portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.Display.ToString, "=", portGroupID, DbType.String, "", Search.SimpleSqlFunctionType.None))
                     dtPortGroup = m_DoSelectWithoutDisplay("SwitchLineClassCode", portGroupSearch, True, "")
 
                     If dtPortGroup.Rows.Count > 0 Then
                         drPortGroup = dtPortGroup.Rows(0)
 
                         ' These two Guid values are the keys of the next two lookups.
-                        lineClassCodeGuid = drPortGroup(portGroup.Fn(SwitchLineClassCode.Fields.SwitchClassOfService, False))
-                        dataLCCGuid = drPortGroup(portGroup.Fn(SwitchLineClassCode.Fields.DataSwitchClassOfService, False))
+                        lineClassCodeGuid = drPortGroup(portGroup.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID, False))
+                        dataLCCGuid = drPortGroup(portGroup.Fn(Common.Schema.SwitchLineClassCode.Fields.DataSwitchClassOfService, False))
 
                         'voice COS
                         portGroupSearch.Items.Clear()
-                        portGroupSearch.AddItemToSearch(New Search.Item(SwitchClassOfService.Fields.Guid.ToString, "=", lineClassCodeGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+                        portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchClassOfService.Fields.Guid.ToString, "=", lineClassCodeGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 
                         dtClassOfService = m_DoSelectWithoutDisplay("SwitchClassOfService", portGroupSearch, True, "")
                         If dtClassOfService.Rows.Count > 0 Then
                             drClassOfService = dtClassOfService.Rows(0)
-                            classOfService = drClassOfService(cos_itcc.Fn(SwitchClassOfService.Fields.Fn, False))
+                            classOfService = drClassOfService(cos_itcc.Fn(Common.Schema.SwitchClassOfService.Fields.Fn, False))
                             dr(FullSwitchDump.FinalOutputFields.ClassOfService.ToString) = classOfService
                         End If
 
@@ -400,12 +400,12 @@ Namespace SwitchReportParser
                         portGroupSearch.Items.Clear()
                         ' The class of restriction lookup is keyed by the line class code's
                         ' DataSwitchClassOfService value.
-                        portGroupSearch.AddItemToSearch(New Search.Item(SwitchClassOfRestriction.Fields.Guid.ToString, "=", dataLCCGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+                        portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchClassOfRestriction.Fields.Guid.ToString, "=", dataLCCGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 
                         dtCOR = m_DoSelectWithoutDisplay("SwitchClassOfRestriction", portGroupSearch, True, "")
                         If dtCOR.Rows.Count > 0 Then
                             drCOR = dtCOR.Rows(0)
-                            classOfRestriction = drCOR(COR_itcc.Fn(SwitchClassOfRestriction.Fields.Fn, False))
+                            classOfRestriction = drCOR(COR_itcc.Fn(Common.Schema.SwitchClassOfRestriction.Fields.Fn, False))
                             dr(FullSwitchDump.FinalOutputFields.ClassOfRestriction.ToString) = classOfRestriction
 
                         End If
@@ -3452,7 +3452,7 @@ Namespace SwitchReportParser
                             tempDN = drLine(1).ToString
 
                             Dim searchParms As New Search.Group(Search.SearchOperator.And)
-                            searchParms.AddItemToSearch(New Search.Item(View.PortsAll.Fields.Switch.ToString, "=", m_switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+                            searchParms.AddItemToSearch(New Search.Item(View.PortsAll.Fields.SwitchGUID.ToString, "=", m_switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
                             searchParms.AddItemToSearch(New Search.Item(View.PortsAll.Fields.DN.ToString, "=", tempDN, DbType.String, "", Search.SimpleSqlFunctionType.None))
 
 

@@ -64,17 +64,17 @@ Namespace SwitchReportParser
             Dim dt As New DataTable
             Using MemStream As New MemoryStream(args.Report.ReportData)
                 Select Case args.SyncAction
-                    Case SwitchSyncProject.SwitchSyncAction.ConnectedSets
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Configured_Sets
                         dt = ParseSETReport(MemStream)
-                    Case SwitchSyncProject.SwitchSyncAction.Telephones
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Port
                         dt = ParsePENReport(MemStream)
-                    Case SwitchSyncProject.SwitchSyncAction.FeatureMask
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Feature_Key_Maps
                         dt = ParseFKMPReport(MemStream)
-                    Case SwitchSyncProject.SwitchSyncAction.SpeedDial
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Switch_Speed_Dial
                         dt = ParseSPEEDReport(MemStream)
-                    Case SwitchSyncProject.SwitchSyncAction.HuntGroup
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Switch_Hunt_Group_Members
                         dt = ParseSwitchHUNTReport(MemStream)
-                    Case SwitchSyncProject.SwitchSyncAction.DialPlanListing
+                    Case DTO.Table.SwitchSyncProject.SwitchSyncAction.Number_Plan_Listing
                         dt = ParseDIALPLANLISTINGReport(MemStream)
                     Case Else
                         EventLogWriter.WriteToEventLog(String.Format("The sync action {0} is not implemented for this switch type", args.SyncAction.ToString), EventLogEntryType.Information)
@@ -474,7 +474,7 @@ Namespace SwitchReportParser
                                 ' SDT_PEN and PEN_NO values are converted through the dial plan,
                                 ' and the token is rebuilt with "=", so the converted number is
                                 ' what gets stored.
-                                If ColHEader.Contains(Utility.SwitchReportFields.HiPath.ConfiguredSet.SDT_PEN.ToString) OrElse ColHEader.Contains(Utility.SwitchReportFields.HiPath.ConfiguredSet.PEN_NO.ToString) Then
+                                If ColHEader.Contains(Utility.SwitchReportFields.HiPath.ConfiguredSet.SDT_PEN.ToString) OrElse ColHEader.Contains(Utility.SwitchReportFields.HiPath.ConfiguredSet.PEN.ToString) Then
                                     Dim kv As New KeyValue(ColHEader)
                                     kv.Value = m_clsSwitchSync.ConvertedDialPlan(m_dtDialPlanMain, kv.Value, True)
                                     ColHEader = kv.Key & "=" & kv.Value
@@ -621,7 +621,7 @@ Namespace SwitchReportParser
                         Dim gotFeat_ls As Guid
                         For Each row As DataRow In dtFKM_Feat_Temp.Rows
 
-                            lsPENs = row.Item(Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureCode.ToString)
+                            lsPENs = row.Item(Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureGUID.ToString)
 
                             gotFeat_ls = CType(row.Item(Common.Schema.FeatureKeyMapFeatIndex.Fields.SwitchFeatureCodeMapGUID.ToString), Guid)
                             mfmFeatureName = SwitchFeatureCode.DoGetManufacturerFeatureName(gotFeat_ls, m_SwitchType, 4)
@@ -645,12 +645,12 @@ Namespace SwitchReportParser
             Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Dim dc As New DAOHelper.DAOCommandBuilder(daoHelper)
             dc.AddRawSQLText("SELECT * FROM FeatureKeyMapFeatIndex WHERE ")
-            dc.AddSQLExpression(Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID.ToString, "=", fkmGUID, DbType.Guid)
+            dc.AddSQLExpression(Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID.ToString, "=", fkmGUID, DbType.Guid)
             dc.AddRawSQLText(" AND ")
-            dc.AddSQLExpression(Common.Schema.FeatureKeyMapFeatIndex.Fields.AddOnNumber.ToString, "=", addonNumber, DbType.Byte)
+            dc.AddSQLExpression(Common.Schema.FeatureKeyMapFeatIndex.Fields.Addon_Number.ToString, "=", addonNumber, DbType.Byte)
             dc.AddRawSQLText(" AND ")
-            dc.AddSQLExpression(Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureCode.ToString, "<=", maxKey, DbType.Int32)
-            dc.AddRawSQLText(" ORDER BY " & Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureCode.ToString)
+            dc.AddSQLExpression(Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureGUID.ToString, "<=", maxKey, DbType.Int32)
+            dc.AddRawSQLText(" ORDER BY " & Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureGUID.ToString)
 
             ds = daoHelper.DB.ExecuteDataSet(dc.BuildDbCommand(True))
             If ds.Tables.Count > 0 Then

@@ -25,10 +25,10 @@ Namespace SwitchReportParser
 
             'get the switchSoftwareLoadRoleFK from switch table
             _cmdBldr = New DAOHelper.DAOCommandBuilder(_helper)
-            _cmdBldr.AddRawSQLText("SELECT " & Common.Schema.Switch.Fields.SwitchSoftwareLoadRoleFK.ToString & _
+            _cmdBldr.AddRawSQLText("SELECT " & Common.Schema.Switch.Fields.SoftwareLoadGUID.ToString & _
                                         " FROM " & Common.Schema.Switch.TblName & _
                                         " WHERE ")
-            _cmdBldr.AddSQLExpression(Common.Schema.Switch.Fields.switchGUID.ToString, "=", switchGUID, DbType.Guid)
+            _cmdBldr.AddSQLExpression(Common.Schema.Switch.Fields.GUID.ToString, "=", switchGUID, DbType.Guid)
 
             ' This must run before the second query is built, because its result is that query's
             ' only filter value.

@@ -5,5 +5,9 @@ namespace Unique.DTO
     /// </summary>
     public interface IDTOUserReference
     {
+        System.Guid GUID { get; set; }
+        string UserName { get; set; }
+        string FirstName { get; set; }
+        string LastName { get; set; }
     }
 }

@@ -10,6 +10,7 @@ namespace Unique.Model
         int Value { get; set; }
         string ItemText { get; set; }
         string GroupText { get; set; }
+        string ProgressFormTitle { get; set; }
         
         int GetPercentage();
     }

@@ -6,6 +6,7 @@ namespace Unique.Model
         public int Value { get; set; }
         public string ItemText { get; set; }
         public string GroupText { get; set; }
+        public string ProgressFormTitle { get; set; }
 
         public int GetPercentage()
         {

@@ -46,7 +46,7 @@ Public Class OrganizationSyncHelper
         Dim newOrgGuid As Guid = Guid.Empty
         If accountSource = AccountSource.CustomerCode Then
             ' For customer codes only a change to OrganizationID supplies an organization.
-            If e.ColumnName = CustomerCodeBilledAssignmentAssoc.Fields.OrganizationID.ToString Then
+            If e.ColumnName = CustomerCodeBilledAssignmentAssoc.Fields.OrganizationGUID.ToString Then
                 newOrgGuid = GuidHelper.ObjectToGuid(e.NewValue)
             End If
 

@@ -5,14 +5,14 @@ Namespace Root.Export
         ''' Adds report elements to a band.
         ''' </summary>
         Public Interface IManageBand
-            Inherits IAddText, IAddHorizontalRule, IAddGrid, IAddTable, IAddGap
+            Inherits IAddCommon, IAddText, IAddHorizontalRule, IAddGrid, IAddTable, IAddGap
         End Interface
 
         ''' <summary>
         ''' Adds report elements to a band header.
         ''' </summary>
         Public Interface IManageBandHeader
-            Inherits IAddText, IAddHorizontalRule, IAddGrid, IAddTable, IAddGap
+            Inherits IAddCommon, IAddText, IAddHorizontalRule, IAddGrid, IAddTable, IAddGap
         End Interface
 
     End Class

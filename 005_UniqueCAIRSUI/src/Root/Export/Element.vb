@@ -7,6 +7,14 @@ Imports I_INFTA = Infragistics.Documents.Report.Table
 Namespace Root.Export
     Partial Public MustInherit Class Element
 
+        ''' <summary>
+        ''' What every band and band header helper offers: text. Callers that add other elements
+        ''' cast it to the IAdd* interface of that element.
+        ''' </summary>
+        Public Interface IAddCommon
+            Inherits IAddText
+        End Interface
+
         Public Interface IAddGrid
             Function AddGrid() As I_INFG.IGrid
         End Interface

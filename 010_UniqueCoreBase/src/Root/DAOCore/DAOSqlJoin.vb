@@ -24,25 +24,28 @@ Namespace Root.DAOCore
             m_commandBuilder = commandBuilder
         End Sub
 
-        Public Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False)
+        Public Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False)
             AddJoin(" INNER JOIN ", firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)
         End Sub
 
-        Public Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False)
+        Public Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False)
             AddJoin(" LEFT OUTER JOIN ", firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)
         End Sub
 
-        Public Sub AddRightOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing)
+        Public Sub AddRightOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing)
             AddJoin(" RIGHT OUTER JOIN ", firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, False)
         End Sub
 
-        Public Sub AddFullOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing)
+        Public Sub AddFullOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing)
             AddJoin(" FULL OUTER JOIN ", firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, False)
         End Sub
 
-        Private Sub AddJoin(ByVal joinKeyword As String, ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, ByVal includeFirstTable As Boolean, ByVal secondTableNewName As String, ByVal useNoLock As Boolean)
+        Private Sub AddJoin(ByVal joinKeyword As String, ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, ByVal includeFirstTable As Boolean?, ByVal secondTableNewName As String, ByVal useNoLock As Boolean)
             If m_commandBuilder IsNot Nothing Then m_sqlBuilder = New StringBuilder
-            If includeFirstTable Then
+            ' Unless told, a join written right after the FROM starts with its first table, and a join
+            ' that follows another one starts at the join keyword.
+            Dim writeFirstTable As Boolean = includeFirstTable.GetValueOrDefault(FollowsFrom())
+            If writeFirstTable Then
                 m_sqlBuilder.Append(firstTable)
                 If useNoLock Then m_sqlBuilder.Append(" WITH (NOLOCK)")
             End If
@@ -65,6 +68,16 @@ Namespace Root.DAOCore
             m_sqlBuilder.Append(QualifyField(secondName, secondField))
             If m_commandBuilder IsNot Nothing Then m_commandBuilder.AppendRaw(m_sqlBuilder.ToString)
         End Sub
+
+        ''' <summary>
+        ''' Whether the SQL written so far ends with the FROM keyword.
+        ''' </summary>
+        Private Function FollowsFrom() As Boolean
+            Dim written As StringBuilder = If(m_commandBuilder IsNot Nothing, m_commandBuilder.GetStringBuilder(), m_sqlBuilder)
+            If written Is Nothing Then Return False
+            Dim text As String = written.ToString.TrimEnd()
+            Return text.EndsWith("FROM", StringComparison.OrdinalIgnoreCase) AndAlso (text.Length = 4 OrElse Char.IsWhiteSpace(text(text.Length - 5)))
+        End Function
 
         Private Shared Function QualifyField(ByVal tableName As String, ByVal fieldName As String) As String
             If fieldName.Contains(".") Then Return fieldName

@@ -159,8 +159,8 @@ namespace Unique.CAIRS.Repairs.Billing
                     = new Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc.SchemaName();
 
                 List<ISelectField> fields = new List<ISelectField>();
-                fields.Add(SelectField.CreateMatching(nm.FnSiteGUID(), SQLAggregateFunction.None));
-                fields.Add(SelectField.CreateMatching(nm.FnCustomerCodeGUID(), SQLAggregateFunction.None));
+                fields.Add(SelectField.CreateMatching(nm.FnSiteGUID(), SQLAggregateFunction.NONE));
+                fields.Add(SelectField.CreateMatching(nm.FnCustomerCodeGUID(), SQLAggregateFunction.NONE));
 
                 sqlBuilder.AddSelectClauseWithFieldList(fields, false);
                 sqlBuilder.AddFromClause(nm.TableOrViewName());

@@ -6,6 +6,7 @@ using System.Diagnostics;
 using Unique.CAIRS.Common.Schema;
 using Unique.CAIRS.Repairs.Schema;
 using Unique.CoreBase.Root.DAOCore;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root.DAOCore.Building;
 using Unique.CoreBase.Root.DAOCore.SqlAccess;
 using Unique.CoreBase.Root.NCESchemaMap.Entry;

@@ -37,7 +37,7 @@ namespace Unique.CAIRS.Repairs.v213xx
             FieldRenameUpdateQuery = Sql.Builder.Append("");
             FieldRenameUpdateQueries = new List<Sql>();
 
-            var oldVersion = Version.Parse(oldDbVersion);
+            var oldVersion = System.Version.Parse(oldDbVersion);
             _RecentRecordTableExists = Unique.Meta.DBTool.SimpleStatic.TableExists("RecentRecordsByUser");
 
             // Only databases at or below revision 21300 replay every recorded rename. Newer ones
@@ -57,7 +57,7 @@ namespace Unique.CAIRS.Repairs.v213xx
         {
             foreach (var baseMetaData in _Metadata.PrimaryList)
             {
-                if (baseMetaData.MetadataCategory == MetadataTypes.DBTable)
+                if (baseMetaData.MetadataCategory == (byte)Unique.Meta.Def.SystemMetadataCategory.SchemaMeta)
                 {
                     var metadata = SchemaDeleteRenameList.DeserializeObject(baseMetaData.JSONStandard);
                     List<KeyValuePair<string, SchemaTableViewChange>> changes = new List<KeyValuePair<string, SchemaTableViewChange>>();
@@ -88,7 +88,7 @@ namespace Unique.CAIRS.Repairs.v213xx
                         RenameTableFieldValues(renameTable.Value);
                     }
                 }
-                else if (baseMetaData.MetadataCategory == MetadataTypes.DBView)
+                else if (baseMetaData.MetadataCategory == (byte)Unique.Meta.Def.SystemMetadataCategory.Datadictionary)
                 {
                     var metadata = JsonConvert.DeserializeObject<RootDefinition>(baseMetaData.JSONStandard);
                     if (metadata.Table?.ChangesList != null && metadata.Table.ChangesList.Count > 0)

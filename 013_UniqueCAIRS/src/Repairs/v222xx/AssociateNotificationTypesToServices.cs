@@ -2,6 +2,8 @@ using System;
 using System.Collections.Generic;
 using Unique.CAIRS.Common.Schema;
 using Unique.CoreBase.Root;
+using Unique.CoreBase.Root.DAOCore;
+using DAOCore = Unique.CoreBase.Root.DAOCore;
 using System.Data.Common;
 using Unique.DTO.Table.EventType;
 using ServiceManagerDTO = Unique.DTO.Table.ServiceManagerConfiguration.DTOBasic;
@@ -101,7 +103,7 @@ namespace Unique.CAIRS.Repairs.v222xx
 				builder.AddLineFeed();
 
 				builder.AddWhereClause();
-				builder.AddSQLExpression(smc[ServiceManagerConfiguration.Fields.ServiceActionName], Unique.CUtil.Data.IDBQueryAdvisor.Operator.Equals, kvp.Key, global::System.Data.DbType.String);
+				builder.AddSQLExpression(smc[ServiceManagerConfiguration.Fields.Service_Action_Name], Unique.CUtil.Data.IDBQueryAdvisor.Operator.Equals, kvp.Key, global::System.Data.DbType.String);
 				builder.AddLineFeed();
 			}
 

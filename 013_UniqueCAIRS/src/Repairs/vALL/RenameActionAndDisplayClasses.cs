@@ -7,6 +7,7 @@ using Unique.CAIRS.Common.Schema;
 using Unique.Meta.Util;
 using Unique.DTO.Table;
 using Unique.CoreBase.Root.DAOCore;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.CoreBase.Root.DTOCore;
 using Unique.DTO.Utilities;
 using Unique.Utilities.DataDictionary;

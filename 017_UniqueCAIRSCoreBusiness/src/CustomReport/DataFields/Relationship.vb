@@ -14,25 +14,25 @@ Namespace CustomReport.DataFields
 		''' <remarks></remarks>
 		Public Sub Account(ByVal sourceData As Transfer.Data.CellDataProperties)
 			sourceData.RelatedLookupTableName = Common.Schema.BillingAccount.TblName
-			sourceData.RelatedDisplayField = Common.Schema.BillingAccount.Fields.BillingAccountNumber.ToString
+			sourceData.RelatedDisplayField = Common.Schema.BillingAccount.Fields.Account_Number.ToString
 		End Sub
 
 		Public Sub CustomerCode(ByVal sourceData As Transfer.Data.CellDataProperties)
 			' Some table names are literal strings and others come from the schema's TblName. A
 			' literal does not follow a schema rename.
 			sourceData.RelatedLookupTableName = "BillingCustomerCode"
-			sourceData.RelatedDisplayField = Common.Schema.BillingCustomerCode.Fields.BillingCustomerCode.ToString
+			sourceData.RelatedDisplayField = Common.Schema.BillingCustomerCode.Fields.Customer_Code.ToString
 		End Sub
 
 		Public Sub Site(ByVal sourceData As Transfer.Data.CellDataProperties)
 			sourceData.RelatedLookupTableName = "Site"
-			sourceData.RelatedDisplayField = Common.Schema.Site.Fields.Name.ToString
+			sourceData.RelatedDisplayField = Common.Schema.Site.Fields.Site.ToString
 		End Sub
 
 		Public Sub Subscriber(ByVal sourceData As Transfer.Data.CellDataProperties)
 			sourceData.RelatedLookupTableName = "SubscriberMain"
 			' The subscriber is shown by last name only.
-			sourceData.RelatedDisplayField = Common.Schema.SubscriberMain.Fields.LastName.ToString
+			sourceData.RelatedDisplayField = Common.Schema.SubscriberMain.Fields.Last_Name.ToString
 		End Sub
 
 		Public Sub TCO(ByVal sourceData As Transfer.Data.CellDataProperties)
@@ -47,7 +47,7 @@ Namespace CustomReport.DataFields
 
 		Public Sub WorkOrderOrTrouble(ByVal sourceData As Transfer.Data.CellDataProperties)
 			sourceData.RelatedLookupTableName = "WorkOrderMain"
-			sourceData.RelatedDisplayField = Common.Schema.WorkOrderMain.Fields.WorkOrderNumber.ToString
+			sourceData.RelatedDisplayField = Common.Schema.WorkOrderMain.Fields.Order_Number.ToString
 		End Sub
 	End Class
 End Namespace

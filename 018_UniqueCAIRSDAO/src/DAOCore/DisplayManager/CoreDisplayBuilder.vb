@@ -167,7 +167,7 @@ Namespace DAOCore.DisplayManager
         props.DisplayTable = m_daoHelper.FillDataTable(query, _
             schema.TableName, False, False)
       Else
-        props.DisplayTable = Utility.GetDataTableFromSchema( _
+        props.DisplayTable = Common.Schema.Utility.GetDataTableFromSchema( _
           schema, False, False)
       End If
     End Sub
@@ -186,16 +186,16 @@ Namespace DAOCore.DisplayManager
       ' TOP 1 with the ascending ORDER BY on creation date picks the user's earliest-created
       ' association when several active profiles match the display.
       cmdBuilder.AddRawSQLText("SELECT TOP 1 ")
-      cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(grSchm.TableName, grSchm.Fn(ProfileDisplayGroup.Fields.ProfileDisplayGroupAssocProfileGrGuid, False), _
-                                                   asSchm.TableName, asSchm.Fn(UserProfileAssociation.Fields.UserProfileAssocProfileGuid, False), True, Nothing, False))
+      cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(grSchm.TableName, grSchm.Fn(ProfileDisplayGroup.Fields.ProfileGUID, False), _
+                                                   asSchm.TableName, asSchm.Fn(UserProfileAssociation.Fields.ProfileGUID, False), True, Nothing, False))
       cmdBuilder.AddRawSQLText(" WHERE ")
-      cmdBuilder.AddSQLExpression(asSchm.Fn(UserProfileAssociation.Fields.UserProfileAssocUserGuid, False), "=", UserPrivileges.UserGUID, DbType.Guid)
+      cmdBuilder.AddSQLExpression(asSchm.Fn(UserProfileAssociation.Fields.UserGUID, False), "=", UserPrivileges.UserGUID, DbType.Guid)
       cmdBuilder.AddAndClause()
-      cmdBuilder.AddSQLExpression(grSchm.Fn(ProfileDisplayGroup.Fields.ProfileDisplayGroupAssocDisplayGroup, False), "=", props.DisplayItem.DisplayKey, DbType.String)
+      cmdBuilder.AddSQLExpression(grSchm.Fn(ProfileDisplayGroup.Fields.DisplayKey, False), "=", props.DisplayItem.DisplayKey, DbType.String)
       cmdBuilder.AddAndClause()
-      cmdBuilder.AddSQLExpression(grSchm.Fn(ProfileDisplayGroup.Fields.ProfileDisplayGroupActive, False), "=", True, DbType.Boolean)
+      cmdBuilder.AddSQLExpression(grSchm.Fn(ProfileDisplayGroup.Fields.Use_Custom_Display, False), "=", True, DbType.Boolean)
       cmdBuilder.AddRawSQLText(" ORDER BY ")
-      cmdBuilder.AddRawSQLText(asSchm.Fn(UserProfileAssociation.Fields.UserProfileAssocDateCreate, True))
+      cmdBuilder.AddRawSQLText(asSchm.Fn(UserProfileAssociation.Fields.PrecedenceLevel, True))
 
       Using cmd = cmdBuilder.BuildDbCommand(True)
         Return GuidHelper.ObjectToGuid(m_daoHelper.DB.ExecuteScalar(cmd))
@@ -209,13 +209,13 @@ Namespace DAOCore.DisplayManager
       cmdBuilder.AddRawSQLText("SELECT * FROM ")
       cmdBuilder.AddRawSQLText(disp.TableName)
       cmdBuilder.AddRawSQLText(" WHERE ")
-      cmdBuilder.AddSQLExpression(disp.Fn(BaseDisplayCustomization.Fields.CustDisplayDisplayKey, False), "=", _
+      cmdBuilder.AddSQLExpression(disp.Fn(BaseDisplayCustomization.Fields.DisplayKey, False), "=", _
          props.DisplayItem.DisplayKey, DbType.String)
       ' The WHERE fixes the display key, so rows are effectively ordered by sort order.
       cmdBuilder.AddRawSQLText(" ORDER BY ")
-      cmdBuilder.AddRawSQLText(disp.Fn(BaseDisplayCustomization.Fields.CustDisplayDisplayKey, False))
+      cmdBuilder.AddRawSQLText(disp.Fn(BaseDisplayCustomization.Fields.DisplayKey, False))
       cmdBuilder.AddCommaToSQLText()
-      cmdBuilder.AddRawSQLText(disp.Fn(BaseDisplayCustomization.Fields.CustDisplaySortOrder, False))
+      cmdBuilder.AddRawSQLText(disp.Fn(BaseDisplayCustomization.Fields.Position, False))
       Return cmdBuilder.BuildDbCommand(True)
     End Function 'GetSystemDisplayQueryCommand
 
@@ -226,11 +226,11 @@ Namespace DAOCore.DisplayManager
       cmdBuilder.AddRawSQLText("SELECT * FROM ")
       cmdBuilder.AddRawSQLText(disp.TableName)
       cmdBuilder.AddRawSQLText(" WHERE ")
-      cmdBuilder.AddSQLExpression(disp.Fn(BaseDisplayCustomization.Fields.CustDisplayDisplayKey, False), "=", props.DisplayItem.DisplayKey, DbType.String)
+      cmdBuilder.AddSQLExpression(disp.Fn(BaseDisplayCustomization.Fields.DisplayKey, False), "=", props.DisplayItem.DisplayKey, DbType.String)
       cmdBuilder.AddRawSQLText(" AND ")
-      cmdBuilder.AddSQLExpression(disp.FnAdditional(ProfileDisplayField.AdditionalFields.CustProfileDisplayFieldProfileGuid), "=", props.ProfileGuid, DbType.Guid)
+      cmdBuilder.AddSQLExpression(disp.FnAdditional(ProfileDisplayField.AdditionalFields.ProfileGUID), "=", props.ProfileGuid, DbType.Guid)
       cmdBuilder.AddRawSQLText(" ORDER BY ")
-      cmdBuilder.AddRawSQLText(disp.Fn(BaseDisplayCustomization.Fields.CustDisplaySortOrder, False))
+      cmdBuilder.AddRawSQLText(disp.Fn(BaseDisplayCustomization.Fields.Position, False))
       Return cmdBuilder.BuildDbCommand(True)
     End Function
   End Class 'CoreDisplayBuilder

@@ -85,8 +85,8 @@ Namespace DataLoader.SetManagement
             ' Every later step depends on this row, so a missing set stops the load before any
             ' other query runs.
             Dim setMain As SetMain.FieldValueClass = LoadSet_SetMain(dsAll, p_setMainGuid)
-            Dim helpButton As SetButton = LoadSet_SetButton(dsAll, p_setMainGuid)
-            Dim helpLine As DirectoryLine = LoadSet_DirectoryLine(dsAll, helpButton)
+            Dim helpButton As Schema.SetButton = LoadSet_SetButton(dsAll, p_setMainGuid)
+            Dim helpLine As Schema.DirectoryLine = LoadSet_DirectoryLine(dsAll, helpButton)
             LoadSet_DirectoryLineProperties(dsAll, helpLine)
             ' Skipped for an empty template GUID, so the SetTemplate table can be absent from the
             ' returned DataSet.
@@ -119,11 +119,11 @@ Namespace DataLoader.SetManagement
 
         Private Function LoadSet_SetButton(ByVal dsAll As DataSet, ByVal p_setMainGuid As Guid) As SetButton
             dsAll.Tables.Add(m_cmdSetButton.FillDataTable(p_setMainGuid))
-            Dim helpButton As SetButton = New SetButton(dsAll)
+            Dim helpButton As Schema.SetButton = New SetButton(dsAll)
             Return helpButton
         End Function
 
-        Private Function LoadSet_DirectoryLine(ByVal dsAll As DataSet, ByVal helpButton As SetButton) As DirectoryLine
+        Private Function LoadSet_DirectoryLine(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton) As DirectoryLine
             'At the moment, either each set button has no dir line, or all the set buttons have dir lines.  However, I will load the set button dir lines in one loop, just in case.
             If helpButton.RowCount = 0 Then
                 ' With no buttons, the schema flag still creates the DirectoryLine table, so the
@@ -139,11 +139,11 @@ Namespace DataLoader.SetManagement
                     firstLoop = False
                 Next
             End If
-            Dim helpLine As DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine As Schema.DirectoryLine = New DirectoryLine(dsAll)
             Return helpLine
         End Function
 
-        Private Sub LoadSet_DirectoryLineProperties(ByVal dsAll As DataSet, ByVal helpLine As DirectoryLine)
+        Private Sub LoadSet_DirectoryLineProperties(ByVal dsAll As DataSet, ByVal helpLine As Schema.DirectoryLine)
             If helpLine.RowCount = 0 Then
                 m_cmdDirLineProps.FillDataSet(dsAll, True)
             Else
@@ -189,12 +189,12 @@ Namespace DataLoader.SetManagement
 #End Region
 
 #Region " Set Button Features "
-        Private Sub LoadSet_SetButtonFeatures(ByVal dsAll As DataSet, ByVal helpButton As SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
+        Private Sub LoadSet_SetButtonFeatures(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
             LoadSet_SetFeaturesByType(dsAll, helpButton, dictLineButtons, False, FeatureCategory.SetButtonUse)
         End Sub
 #End Region
 #Region " Set Button BFTN "
-        Private Sub LoadSet_SetButtonBFTN(ByVal dsAll As DataSet, ByVal helpButton As SetButton)
+        Private Sub LoadSet_SetButtonBFTN(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton)
             LoadSet_SetButtonBFTNAssignments(dsAll, helpButton)
         End Sub
 #End Region
@@ -203,7 +203,7 @@ Namespace DataLoader.SetManagement
         ''' The feature category comes from the set type's CategoryType. An empty set type GUID
         ''' yields FeatureCategory.None without a query.
         ''' </summary>
-        Private Sub LoadSet_SetNumberFeatures(ByVal dsAll As DataSet, ByVal helpButton As SetButton, ByVal setTypeGuid As Guid, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
+        Private Sub LoadSet_SetNumberFeatures(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton, ByVal setTypeGuid As Guid, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
             Dim featureCategoryType As FeatureCategory = LoadSet_GetFeatureCategoryType(setTypeGuid)
             LoadSet_SetFeaturesByType(dsAll, helpButton, dictLineButtons, True, featureCategoryType)
         End Sub
@@ -213,7 +213,7 @@ Namespace DataLoader.SetManagement
         ''' False only those not in it. Every call writes into the same SetButtonFeaturesDetailed
         ''' table.
         ''' </summary>
-        Private Sub LoadSet_SetFeaturesByType(ByVal dsAll As DataSet, ByVal helpButton As SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte), ByVal loadForDirectory As Boolean, ByVal featureCategory As FeatureCategory)
+        Private Sub LoadSet_SetFeaturesByType(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte), ByVal loadForDirectory As Boolean, ByVal featureCategory As FeatureCategory)
             ' The table may already exist from the earlier pass. In that case no fill here may
             ' reload the schema, so firstLoop starts False.
             Dim firstLoop As Boolean = Not dsAll.Tables.Contains(m_cmdSetButtonFeaturesDetailed.TableOrViewName)
@@ -237,7 +237,7 @@ Namespace DataLoader.SetManagement
             End If
         End Sub
 
-        Private Sub LoadSet_SetButtonBFTNAssignments(ByVal dsAll As DataSet, ByVal helpButton As SetButton)
+        Private Sub LoadSet_SetButtonBFTNAssignments(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton)
             ' BFTN assignments are read for every button, with or without a directory line.
             Dim firstLoop As Boolean = Not dsAll.Tables.Contains(m_cmdSetButtonBFTN.TableOrViewName)
             For Each row As DataRow In helpButton.Table.Rows
@@ -255,7 +255,7 @@ Namespace DataLoader.SetManagement
         ''' <summary>
         ''' Used as a set of button GUIDs, so a button with several directory lines appears once.
         ''' </summary>
-        Private Function GetButtonGuidsHavingDirectoryLine(ByVal helpButton As SetButton, ByVal helpLine As DirectoryLine) As Dictionary(Of Guid, Byte)
+        Private Function GetButtonGuidsHavingDirectoryLine(ByVal helpButton As Schema.SetButton, ByVal helpLine As Schema.DirectoryLine) As Dictionary(Of Guid, Byte)
             Dim dict As New Dictionary(Of Guid, Byte)
             For Each row As DataRow In helpLine.Table.Rows
                 Dim fieldValue As DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
@@ -273,7 +273,7 @@ Namespace DataLoader.SetManagement
         ''' Each button GUID is passed as the CallPickUpGroupGUID filter of the call pickup member
         ''' table. A repeated button GUID is queried only once.
         ''' </summary>
-        Private Function LoadSet_CallPickupMember(ByVal dsAll As DataSet, ByVal helpButton As SetButton) As DirectoryLine
+        Private Function LoadSet_CallPickupMember(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton) As DirectoryLine
             If helpButton.RowCount = 0 Then
                 m_cmdCallPickupMember.FillDataSet(dsAll, True, Guid.Empty)
             Else
@@ -291,7 +291,7 @@ Namespace DataLoader.SetManagement
                     firstLoop = False
                 Next
             End If
-            Dim helpLine As DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine As Schema.DirectoryLine = New DirectoryLine(dsAll)
             Return helpLine
         End Function
 #End Region
@@ -301,7 +301,7 @@ Namespace DataLoader.SetManagement
         ''' Same pattern as call pickup. Each distinct button GUID filters IntercomGroupMember by
         ''' IntercomGroupGUID.
         ''' </summary>
-        Private Function LoadSet_IntercomMember(ByVal dsAll As DataSet, ByVal helpButton As SetButton) As DirectoryLine
+        Private Function LoadSet_IntercomMember(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton) As DirectoryLine
             If helpButton.RowCount = 0 Then
                 m_cmdIntercomMember.FillDataSet(dsAll, True, Guid.Empty)
             Else
@@ -319,7 +319,7 @@ Namespace DataLoader.SetManagement
                     firstLoop = False
                 Next
             End If
-            Dim helpLine As DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine As Schema.DirectoryLine = New DirectoryLine(dsAll)
             Return helpLine
         End Function
 #End Region
@@ -329,7 +329,7 @@ Namespace DataLoader.SetManagement
         ''' Driven by directory lines, not buttons. Each distinct line GUID filters
         ''' AutomaticCallDistributionMember by AutomaticCallDistributionGUID.
         ''' </summary>
-        Private Function LoadSet_AutomaticCallDistributionMember(ByVal dsAll As DataSet, ByVal helpLine As DirectoryLine) As DirectoryLine
+        Private Function LoadSet_AutomaticCallDistributionMember(ByVal dsAll As DataSet, ByVal helpLine As Schema.DirectoryLine) As DirectoryLine
             If helpLine.RowCount = 0 Then
                 m_cmdAutomaticCallDistributionMember.FillDataSet(dsAll, True, Guid.Empty)
             Else
@@ -504,7 +504,7 @@ Namespace DataLoader.SetManagement
 
         Protected Overrides ReadOnly Property FnReturnValue() As String
             Get
-                Return Schema.Switch.Fields.SwitchType.ToString
+                Return Schema.Switch.Fields.Switch_Type.ToString
             End Get
         End Property
 
@@ -538,7 +538,7 @@ Namespace DataLoader.SetManagement
 
         Protected Overrides ReadOnly Property FnReturnValue() As String
             Get
-                Return Schema.SetType.Fields.CategoryType.ToString
+                Return Schema.SetType.Fields.Set_Category.ToString
             End Get
         End Property
 

@@ -38,13 +38,13 @@ Public Class LastBillDateHelper
 
             .AddRawSQLText("SELECT ")
             .AddRawSQLText("MAX(")
-            .AddRawSQLText(schBilledHistory.Fn(Schema.BilledHistory.Fields.BilledDate))
+            .AddRawSQLText(schBilledHistory.Fn(Schema.BilledHistory.Fields.Billed_Date))
             .AddRawSQLText(")")
             .AddRawSQLText(" FROM ")
             .AddRawSQLText(schBilledHistory.TableName)
             .AddRawSQLText(" WHERE ")
             ' The parameter value is overwritten on every call before the command runs.
-            .AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.BilledAccountGUID), "=", Guid.Empty, System.Data.DbType.Guid)
+            .AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID), "=", Guid.Empty, System.Data.DbType.Guid)
 
             Return .BuildDbCommand(True)
         End With

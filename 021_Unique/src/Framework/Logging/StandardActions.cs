@@ -10,7 +10,7 @@ namespace Unique.Framework.Logging
     /// Logs messages of services and server actions: into the ServiceExceptionLog table, or, when
     /// the database cannot take the entry, into the Windows event log.
     /// </summary>
-    public class StandardActions
+    public partial class StandardActions
     {
         /// <summary>
         /// Stores the message under the action (actionKey) and the system it came from (source),

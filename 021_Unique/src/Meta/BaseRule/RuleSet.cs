@@ -6,5 +6,7 @@ namespace Unique.Meta.BaseRule
     /// </summary>
     public class RuleSet
     {
+        /// <summary>The schema (table) key the set was loaded for.</summary>
+        public string SchemaKey { get; set; }
     }
 }

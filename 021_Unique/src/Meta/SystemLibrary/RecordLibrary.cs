@@ -73,7 +73,7 @@ namespace Unique.Meta.SystemLibrary
             Guid referenceGuid = change.RecordGUID.Value;
             Sql removePrevious = Sql.Builder.Append("DELETE FROM SystemPendingNew WHERE SystemNewRecordReferenceGUID = @0 AND SchemaKey = @1 AND FieldName = @2",
                 referenceGuid, change.RecordType, change.FieldName);
-            Sql insert = Sql.Builder.Append(@"INSERT INTO SystemPendingNew (GUID, SystemNewRecordReferenceGUID, SchemaKey, FieldName, Value, RawValue, LastModifiedDateTime)
+            Sql insert = Sql.Builder.Append(@"INSERT INTO SystemPendingNew (GUID, SystemNewRecordReferenceGUID, SchemaKey, FieldName, Value, Raw_Value, LastModifiedDateTime)
                 VALUES (@0, @1, @2, @3, @4, @5, @6)",
                 Guid.NewGuid(), referenceGuid, change.RecordType, change.FieldName, change.NewValue, change.NewRawValue, DateTime.Now);
             DatabaseCalls.ExecuteQueries(new List<Sql> { removePrevious, insert });

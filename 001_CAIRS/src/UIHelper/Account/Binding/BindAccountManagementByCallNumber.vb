@@ -138,7 +138,7 @@ Namespace UIHelper.Account.Binding
 
         Protected Overrides Function GetDefaultChargeType() As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType?
 
-            Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Calls
+            Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges
 
         End Function
 

@@ -67,7 +67,7 @@ Namespace UIHelper.Account.Binding
 
             ret.OrgGuid = Guid.Empty 'Org changed, need to clear Org to force the new Org to be set
             ret.SubscriberGuid = Guid.Empty 'New org, need to clear subscriber
-            ret.ChargeType = BilledAssignmentAccounts.ChargeType.AllCharges 'reset to defaults
+            ret.ChargeType = BilledAssignmentAccounts.ChargeType.All_Charges 'reset to defaults
             ret.SiteGuid = Guid.Empty 'reset to defaults
             If (Not IsOrganizationFilteredByAccount()) Then
                 ret.AccountGuid = Guid.Empty 'If Org is not filtered by Account, the new Org may have a different Account

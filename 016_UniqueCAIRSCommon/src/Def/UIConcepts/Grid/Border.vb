@@ -11,6 +11,7 @@ Public Class Border
         SingleLine
         DoubleLine
         Medium
+        Dashed = 4
     End Enum
 
     ''' <summary>

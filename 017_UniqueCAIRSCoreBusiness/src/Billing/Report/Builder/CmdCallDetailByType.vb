@@ -568,13 +568,13 @@ Namespace Billing.Report.Builder
         ''' </summary>
         Protected Overrides Function FillGroupByTable(args As ArgsReportSection) As DataTable
             ' GetValue must return a value here, because ToString on Nothing throws.
-            Dim extension = args.SectionValue.GetValue(BaseBillingReportConfigurationSection.ElementDataField.TableCallsExtensionWithMemberCode).ToString()
+            Dim extension = args.SectionValue.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString()
             m_cmdByType.Parameters(1).Value = extension
             Return MyBase.FillGroupByTable(args)
         End Function
 
         Protected Overrides Function ExecuteReader(values As ISectionDataValue) As DbDataReader
-            Dim extension = values.GetValue(BaseBillingReportConfigurationSection.ElementDataField.TableCallsExtensionWithMemberCode).ToString()
+            Dim extension = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString()
             Return ExecuteReader(extension)
         End Function
 

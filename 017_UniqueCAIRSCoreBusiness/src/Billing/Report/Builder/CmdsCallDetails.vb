@@ -33,7 +33,7 @@ Namespace Billing.Report.Builder
 #Region "statement builder"
         'Charge Detail by Extension 
         Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
-            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
+            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString
 
             Return ExecuteReader(myExtension)
         End Function
@@ -53,7 +53,7 @@ Namespace Billing.Report.Builder
                 ' The empty string is only the build-time value; ExecuteReader overwrites it for
                 ' every section. It is added before the base call so it stays ahead of any
                 ' parameters the base adds.
-                sqlBuilder.AddSQLExpression(.Fn(.Fields.FnTELCO_ExtensionNo), "=", String.Empty, DbType.String)
+                sqlBuilder.AddSQLExpression(.Fn(.Fields.Extension), "=", String.Empty, DbType.String)
             End With
 
             MyBase.ConfigureBuilder_AddOtherSearchFields(sqlBuilder)
@@ -82,7 +82,7 @@ Namespace Billing.Report.Builder
 #Region "statement builder"
         'Charge Detail by Extension 
         Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
-            Dim s As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
+            Dim s As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString
 
             Return ExecuteReader(s)
         End Function
@@ -100,7 +100,7 @@ Namespace Billing.Report.Builder
             With Sch
                 ' Overwritten in ExecuteReader. Keep this before the base call so its parameter
                 ' index stays 1.
-                sqlBuilder.AddSQLExpression(.Fn(.Fields.FnTELCO_ExtensionNo), "=", String.Empty, DbType.String)
+                sqlBuilder.AddSQLExpression(.Fn(.Fields.Extension), "=", String.Empty, DbType.String)
             End With
 
             MyBase.ConfigureBuilder_AddOtherSearchFields(sqlBuilder)

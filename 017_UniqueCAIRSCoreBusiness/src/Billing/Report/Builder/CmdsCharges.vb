@@ -76,7 +76,7 @@ Namespace Billing.Report.Builder
 
         Protected Sub ConfigureBuilder_AddFromTable(ByVal sqlBuilder As DAOCore.ICommandBuilder)
             sqlBuilder.AddFromClause()
-            sqlBuilder.AddRawSQLText(m_schOneTime.TableName)
+            sqlBuilder.AddRawSQLText(m_schOneTime.TableOrViewName)
         End Sub
 
         Protected Overridable Sub ConfigureBuilder_AddDefaultWhereClause( _
@@ -264,7 +264,7 @@ Namespace Billing.Report.Builder
 
         Protected Overridable Function FillGroupByTable(ByVal args As ArgsReportSection) As DataTable
             ' args is not used; the same prebuilt command runs for the bill history on every call.
-            Return DAOManager.FillManager.FillDataTable(m_cmdByType, m_schOneTime.TableName, False, False)
+            Return DAOManager.FillManager.FillDataTable(m_cmdByType, m_schOneTime.TableOrViewName, False, False)
         End Function
 
 #End Region
@@ -352,8 +352,8 @@ Namespace Billing.Report.Builder
 #Region "statement builder"
         '//  GetCommand Query
         Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
-            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
-            Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType))
+            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString
+            Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type))
 
             ' Index 1 is the item name or number expression and index 2 the item type expression,
             ' both from ConfigureBuilder_AddOtherSearchFields.
@@ -587,8 +587,8 @@ Namespace Billing.Report.Builder
         End Sub
         
         Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As System.Data.Common.DbDataReader
-            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
-            Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType))
+            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString
+            Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type))
 
             ' Overwrites the '' and 0 given in ConfigureBuilder_AddWhereClause.
             m_dbCommand.Parameters(1).Value = myExtension

@@ -67,7 +67,7 @@ Namespace Billing.Report.Builder
 
         Protected Overrides Sub ConfigureBuilder(ByVal sqlBuilder As DAOCore.ICommandBuilder)
             Dim allFields As List(Of DAOCore.DAODataCommand.ISelectField) = ConfigureBuilder_BuildSelectList()
-            sqlBuilder.AddSelectFromTableWithFieldList(allFields, SchRef.TableName, False)
+            sqlBuilder.AddSelectFromTableWithFieldList(allFields, SchRef.TableOrViewName, False)
             ConfigureBuilder_AddWhereClause(sqlBuilder)
             sqlBuilder.AddGroupByClauseWithFieldList(allFields)
         End Sub
@@ -126,8 +126,8 @@ Namespace Billing.Report.Builder
         End Sub
 
         Protected Overrides Function ExecuteReader(ByVal values As ISectionDataValue) As DbDataReader
-            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Extension).ToString
-            Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType))
+            Dim myExtension As String = values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number).ToString
+            Dim assignmentTypeValue As BaseReportSeparationHelper.AssignmentTypeValue = BaseReportSeparationHelper.AssignmentTypeValue.ResolveValue(values.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type))
 
             m_dbCommand.Parameters(1).Value = myExtension
             m_dbCommand.Parameters(2).Value = CType(assignmentTypeValue.Value, Byte)

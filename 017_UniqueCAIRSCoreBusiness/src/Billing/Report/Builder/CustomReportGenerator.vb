@@ -120,7 +120,7 @@ Namespace Billing.Report.Builder
         ''' preview generated in 2024 gets fiscal year "2024". The account GUID is left empty.
         ''' </summary>
         Private Sub CreateDummyBilledHistoryRecordForPreview(billHistory As Common.Helpers.Billing.History)
-            Dim myRow = billHistory.NewRow
+            billHistory.NewRow()
 
             billHistory.Guid = Guid.Empty
             billHistory.BillFromDate = m_dateTimeGenerated
@@ -151,7 +151,7 @@ Namespace Billing.Report.Builder
                 Using myAccountType As New Helpers.DAOCore.Billing.AccountTypeLoader(args)
                     Dim planLoader As New Helpers.DAOCore.Billing.CyclePlanLoader(myDAOManager)
                     Dim plantable = planLoader.Load(myConnectionManager)
-                    Dim billCycleHelper = plantable.GetBillCyclePlanGUIDFromBillEndDate(m_dateTimeGenerated, BillingAccount.Account_Type.ClientAccount)
+                    Dim billCycleHelper = plantable.GetBillCyclePlanGUIDFromBillEndDate(m_dateTimeGenerated, BillingAccount.Account_Type.Unofficial)
                     Return billCycleHelper.GUID
                 End Using
             End Using
@@ -179,17 +179,17 @@ Namespace Billing.Report.Builder
                 lastText = ManageLastText(headerField, lastText)
 
                 Select Case headerField.HeaderElementType
-                    Case BillingReportConfigurationHeaderRow.HeaderElementType.DataElement
+                    Case DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Data_Field_Value
                         lastText = AddDataElement(headerField, addHeaderHelper, args.SectionValue, lastText)
-                    Case BillingReportConfigurationHeaderRow.HeaderElementType.DateTimeGeneratedElement
+                    Case DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Date_And_Time_Generated
                         lastText = AddDateTimeGeneratedElement(headerField, addHeaderHelper, lastText)
-                    Case BillingReportConfigurationHeaderRow.HeaderElementType.HorizontalLine
+                    Case DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Horizontal_Line
                         AddHorizontalLineElement(headerField, addHeaderHelper)
-                    Case BillingReportConfigurationHeaderRow.HeaderElementType.PageNumberElement
+                    Case DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Page_Numbering
                         lastText = AddPageNumberElement(headerField, addHeaderHelper, lastText)
-                    Case BillingReportConfigurationHeaderRow.HeaderElementType.TextElement
+                    Case DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Text_Only
                         lastText = AddTextElement(headerField, addHeaderHelper, lastText)
-                    Case BillingReportConfigurationHeaderRow.HeaderElementType.VerticalSpacer
+                    Case DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Empty_Row
                         AddStandardGapElement(addHeaderHelper)
                 End Select
             Next
@@ -209,59 +209,59 @@ Namespace Billing.Report.Builder
                 lastText = ManageLastText(myField, lastText)
 
                 Select Case myField.BodyElementType
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.TextElement
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Text_Only
                         lastText = AddTextElement(myField, myAddHelper, lastText)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.DataElement
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Data_Field_Value
                         lastText = AddDataElement(myField, myAddHelper, args.SectionValue, lastText)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.HorizontalLine
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Horizontal_Line
                         AddHorizontalLineElement(myField, myAddHelper)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.VerticalSpacer
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Empty_Row
                         AddStandardGapElement(myAddHelper)
 
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallDetailSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Call_Record_Detail
                         ' Section elements return nothing to chain. ManageLastText already cleared
                         ' lastText for them, so text after a section starts a new block.
                         AddCallRecordDetailSection(args, myField, ChargeTypeIncludeOption.All_Charges)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallDetailByCallTypeSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Call_Record_Detail_Separated_By_Call_Type
                         AddCallRecordDetailByCallTypeSection(args, myField, ChargeTypeIncludeOption.All_Charges)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallSummaryByCallTypeSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Call_Record_Summary_By_Call_Type
                         ' The call summary by call type is only offered with all charges; there is
                         ' no reimbursable or non-reimbursable form of it.
                         AddCallRecordSummaryByCallTypeSection(args, myField, ChargeTypeIncludeOption.All_Charges)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyOneTimeChargesSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.One_Time_Charge_Detail
                         AddOneTimeChargesSection(args, myField, ChargeTypeIncludeOption.All_Charges)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyRecurringChargesSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Recurring_Charge_Detail
                         AddRecurringChargesSection(args, myField, ChargeTypeIncludeOption.All_Charges)
 
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallDetailReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Reimbursable_Call_Record_Detail
                         AddCallRecordDetailSection(args, myField, ChargeTypeIncludeOption.Reimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallDetailByCallTypeReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Reimbursable_Call_Record_Detail_Separated_By_Call_Type
                         AddCallRecordDetailByCallTypeSection(args, myField, ChargeTypeIncludeOption.Reimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyOneTimeChargesReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Reimbursable_One_Time_Charge_Detail
                         AddOneTimeChargesSection(args, myField, ChargeTypeIncludeOption.Reimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyRecurringChargesReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Reimbursable_Recurring_Charge_Detail
                         AddRecurringChargesSection(args, myField, ChargeTypeIncludeOption.Reimbursable_Only)
 
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallDetailNonReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.NonReimbursable_Call_Record_Detail
                         AddCallRecordDetailSection(args, myField, ChargeTypeIncludeOption.NonReimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyCallDetailByCallTypeNonReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.NonReimbursable_Call_Record_Detail_Separated_By_Call_Type
                         AddCallRecordDetailByCallTypeSection(args, myField, ChargeTypeIncludeOption.NonReimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyOneTimeChargesNonReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.NonReimbursable_One_Time_Charge_Detail
                         AddOneTimeChargesSection(args, myField, ChargeTypeIncludeOption.NonReimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyRecurringChargesNonReimbursableSection
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.NonReimbursable_Recurring_Charge_Detail
                         AddRecurringChargesSection(args, myField, ChargeTypeIncludeOption.NonReimbursable_Only)
 
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyRecurringChargesSummaryByItem
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Recurring_Charge_Summary_by_Item
                         AddRecurringChargesSummaryByItemSection(args, myField, ChargeTypeIncludeOption.All_Charges)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyRecurringChargesSummaryByItemReimbursable
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Reimbursable_Recurring_Charge_Summary_by_Item
                         AddRecurringChargesSummaryByItemSection(args, myField, ChargeTypeIncludeOption.Reimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyRecurringChargesSummaryByItemNonReimbursable
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.NonReimbursable_Recurring_Charge_Summary_by_Item
                         AddRecurringChargesSummaryByItemSection(args, myField, ChargeTypeIncludeOption.NonReimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyOneTimeChargesSummaryByItem
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.OneTime_Charge_Summary_by_Item
                         AddOneTimeChargesSummaryByItemSection(args, myField, ChargeTypeIncludeOption.All_Charges)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyOneTimeChargesSummaryByItemReimbursable
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Reimbursable_OneTime_Charge_Summary_by_Item
                         AddOneTimeChargesSummaryByItemSection(args, myField, ChargeTypeIncludeOption.Reimbursable_Only)
-                    Case Common.Schema.BillingReportConfigurationSection.SectionElementType.BodyOneTimeChargesSummaryByItemNonReimbursable
+                    Case DTO.Table.BillingReportConfigurationSection.SectionElementType.NonReimbursable_OneTime_Charge_Summary_by_Item
                         AddOneTimeChargesSummaryByItemSection(args, myField, ChargeTypeIncludeOption.NonReimbursable_Only)
                 End Select
             Next
@@ -381,9 +381,9 @@ Namespace Billing.Report.Builder
         ''' </summary>
         Private Sub AddTextElement_SetAlignment(myElement As IBillingSectionFieldValueClass, p_currentText As IText)
             Select Case myElement.TextAndDataOutputOption
-                Case Common.Schema.BaseReportConfigurationSection.TextAndDataOutputOption.TextAndDataCenterAlign
+                Case DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption.Center
                     p_currentText.Alignment = New TextAlignment(Alignment.Center)
-                Case Common.Schema.BaseReportConfigurationSection.TextAndDataOutputOption.TextAndDataRightAlign
+                Case DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption.Right_Justify
                     p_currentText.Alignment = New TextAlignment(Alignment.Right)
             End Select
 
@@ -407,7 +407,7 @@ Namespace Billing.Report.Builder
         ''' Every other option ends the run, so the next element starts a new text block.
         ''' </summary>
         Private Function AddTextElement_ReturnIText(ByVal myElement As IBillingSectionFieldValueClass, ByVal p_currentText As IText) As IText
-            If myElement.TextAndDataOutputOption = Common.Schema.BaseReportConfigurationSection.TextAndDataOutputOption.TextAndDataNewLine Then
+            If myElement.TextAndDataOutputOption = DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption.Keep_With_Next_Text Then
                 Return p_currentText
             End If
             Return Nothing
@@ -424,17 +424,17 @@ Namespace Billing.Report.Builder
             Dim myTextStyle As Style = GetStyle(myElement)
 
             ' A missing data field is treated as DoNotInclude.
-            Dim myDataValue As Object = p_sectionValue.GetValue(myElement.ElementDataField.GetValueOrDefault(BaseBillingReportConfigurationSection.ElementDataField.DoNotInclude))
+            Dim myDataValue As Object = p_sectionValue.GetValue(myElement.ElementDataField.GetValueOrDefault(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.None))
             ' A null value prints as empty text instead of failing on ToString.
             If myDataValue Is Nothing Then
                 myDataValue = String.Empty
             End If
 
             Select Case myElement.TextAndDataOutputOption
-                Case Common.Schema.BaseReportConfigurationSection.TextAndDataOutputOption.Table
+                Case DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption.Left_Justify_Text_Right_Justify_Data
                     AddDataElement_AddToTable(myElement, myAddHelper, p_sectionValue, myDataValue, Alignment.Right, myTextStyle)
                     Return Nothing
-                Case Common.Schema.BaseReportConfigurationSection.TextAndDataOutputOption.Table_AlignLeft
+                Case DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption.Text_Tab_Data
                     AddDataElement_AddToTable(myElement, myAddHelper, p_sectionValue, myDataValue, Alignment.Left, myTextStyle)
                     Return Nothing
             End Select
@@ -467,7 +467,7 @@ Namespace Billing.Report.Builder
         Private Function AddDataElement_ShouldProcess(ByVal myElement As IBillingSectionFieldValueClass) As Boolean
             ' An element is skipped only when it has neither a data field nor text. A text-only
             ' data element still prints its label.
-            If myElement.ElementDataField.GetValueOrDefault(BaseBillingReportConfigurationSection.ElementDataField.DoNotInclude) = BaseBillingReportConfigurationSection.ElementDataField.DoNotInclude Then
+            If myElement.ElementDataField.GetValueOrDefault(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.None) = DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.None Then
                 If myElement.Text = String.Empty Then
                     Return False  'no data to place
                 End If
@@ -481,7 +481,7 @@ Namespace Billing.Report.Builder
         ''' </summary>
         Private Function ManageLastText(myElement As IBillingSectionFieldValueClass, p_lastText As IText) As IText
             Select Case myElement.ElementType
-                Case BillingReportConfigurationSection.SectionElementType.DataElement, BillingReportConfigurationSection.SectionElementType.TextElement, BillingReportConfigurationHeaderRow.HeaderElementType.PageNumberElement, BillingReportConfigurationHeaderRow.HeaderElementType.DateTimeGeneratedElement
+                Case DTO.Table.BillingReportConfigurationSection.SectionElementType.Data_Field_Value, DTO.Table.BillingReportConfigurationSection.SectionElementType.Text_Only, DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Page_Numbering, DTO.Table.BillingReportConfigurationHeaderRow.HeaderElementType.Date_And_Time_Generated
                     'leave as is
                 Case Else
                     Return Nothing

@@ -118,34 +118,34 @@ Namespace Billing.Report.Builder
                 Dim accountNumber As String = anLoader.LoadAccountNumber(HelpBillHistory.BillingAccountGUID)
 
 
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AccountNumber, accountNumber)
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Account_Number, accountNumber)
 
                 ' Example: billing period "P3" with fiscal year 2024 gives "P3, Fiscal Year 2024".
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.FortheBillingPeriodAndFiscalYear, cpRecord.BillingPeriod & ", Fiscal Year " & HelpBillHistory.FiscalYear)
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillingPeriod, cpRecord.BillingPeriod)
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDate, New DateValue(HelpBillHistory.BillToDate))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_Cycle_Period_With_Fiscal_Year, cpRecord.BillingPeriod & ", Fiscal Year " & HelpBillHistory.FiscalYear)
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_Cycle_Period_No_Fiscal_Year, cpRecord.BillingPeriod)
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_End_Date, New DateValue(HelpBillHistory.BillToDate))
 
 
                 ' Each month offset is applied to the bill-to date. For example, -1 on a bill-to
                 ' date in January gives December of the year before.
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateMonthAndYearLong, FormatDateMonthAndYear(HelpBillHistory.BillToDate))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateMonthAndYear1MonthBefore, FormatDateMonthAndYear(HelpBillHistory.BillToDate, -1))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateMonthAndYear2MonthsBefore, FormatDateMonthAndYear(HelpBillHistory.BillToDate, -2))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateMonthAndYear1MonthAfter, FormatDateMonthAndYear(HelpBillHistory.BillToDate, 1))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateMonthAndYear2MonthsAfter, FormatDateMonthAndYear(HelpBillHistory.BillToDate, 2))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_End_Month_And_Year, FormatDateMonthAndYear(HelpBillHistory.BillToDate))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_End_Month_And_Year_Previous_Month, FormatDateMonthAndYear(HelpBillHistory.BillToDate, -1))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_End_Month_And_Year_2_Months_Previous, FormatDateMonthAndYear(HelpBillHistory.BillToDate, -2))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_End_Month_And_Year_Next_Month, FormatDateMonthAndYear(HelpBillHistory.BillToDate, 1))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_End_Month_And_Year_Next_2_Months, FormatDateMonthAndYear(HelpBillHistory.BillToDate, 2))
 
 
                 ' Stored as plain text, unlike BillCycleDateRangeFrom, which stays a DateValue.
                 ' Both ends use the short date format.
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateRangeAsss, New DateValue(HelpBillHistory.BillFromDate).ToString & " to " & New DateValue(HelpBillHistory.BillToDate).ToString)
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BillCycleDateRangeFrom, New DateValue(HelpBillHistory.BillFromDate))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_Start_And_End_Date, New DateValue(HelpBillHistory.BillFromDate).ToString & " to " & New DateValue(HelpBillHistory.BillToDate).ToString)
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Bill_Start_Date, New DateValue(HelpBillHistory.BillFromDate))
 
                 ' Charges, payments and adjustments, and balance due come from the balance data.
                 ' The previous balance comes from the history, where Nothing counts as zero.
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.TotalCurrentPeriodCharges, New CurrencyValue(helpBalance.Charges, CurrencySymbol))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.TotalCurrentPeriodAdjustments, New CurrencyValue(helpBalance.PaymentsAndAdjustments, CurrencySymbol))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.TotalPreviousBalance, New CurrencyValue(HelpBillHistory.PreviousBalance.GetValueOrDefault, CurrencySymbol))
-                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BalanceDue, New CurrencyValue(helpBalance.BalanceDue, CurrencySymbol))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Charges_By_Account, New CurrencyValue(helpBalance.Charges, CurrencySymbol))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Payments_And_Adjustments_By_Account, New CurrencyValue(helpBalance.PaymentsAndAdjustments, CurrencySymbol))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Account_Previous_Balance, New CurrencyValue(HelpBillHistory.PreviousBalance.GetValueOrDefault, CurrencySymbol))
+                newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Account_Balance_Due, New CurrencyValue(helpBalance.BalanceDue, CurrencySymbol))
 
 
                 ' GetValueOrDefault turns a missing charge into zero, so every total is always
@@ -187,14 +187,14 @@ Namespace Billing.Report.Builder
             Dim schOrgAssoc As Common.Schema.BillingAccountOrgAssoc = New Common.Schema.BillingAccountOrgAssoc
             Dim args As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
             ' Association rows are matched on the bill's billing account GUID.
-            args.SearchGroup.Items.Add(New Item(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.BillingAccountRecord_Object_GUID, False), "=", HelpBillHistory.BillingAccountGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
-            args.SelectClauseDefaultList.Add(DAODataCommand.SelectField.CreateMatching(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.BillingAccountRecord_Object_GUID, False), SQLAggregateFunction.None))
-            args.SelectClauseDefaultList.Add(DAODataCommand.SelectField.CreateMatching(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.OrgDataRecord_Object_GUID, False), SQLAggregateFunction.None))
+            args.SearchGroup.Items.Add(New Item(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.BillingAccountGUID, False), "=", HelpBillHistory.BillingAccountGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
+            args.SelectClauseDefaultList.Add(DAODataCommand.SelectField.CreateMatching(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.BillingAccountGUID, False), SQLAggregateFunction.None))
+            args.SelectClauseDefaultList.Add(DAODataCommand.SelectField.CreateMatching(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.OrganizationGUID, False), SQLAggregateFunction.None))
             Dim orgByAccountLoader = New Common.Helpers.DAOCore.Organization.ByAccountLoader(e, args)
             Dim tbl As DataTable = orgByAccountLoader.LoadTable
             ' The detail query runs only when exactly one association row exists.
             If tbl.Rows.Count = 1 Then
-                Dim guidOrg As Guid = CType(tbl.Rows(0)(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.OrgDataRecord_Object_GUID, False)), Guid)
+                Dim guidOrg As Guid = CType(tbl.Rows(0)(schOrgAssoc.Fn(Common.Schema.BillingAccountOrgAssoc.Fields.OrganizationGUID, False)), Guid)
                 Dim cb = e.DAOManager.CreateCommandBuilder
                 ' Only schema field and table names go into the raw text. The organization GUID is
                 ' passed as a typed Guid expression.
@@ -423,7 +423,7 @@ Namespace Billing.Report.Builder
             Public Shared Function ResolveValue(rawData As Object) As AssignmentTypeValue
                 Dim returnValue As AssignmentTypeValue = TryCast(rawData, AssignmentTypeValue)
                 If returnValue Is Nothing Then
-                    returnValue = New AssignmentTypeValue(Common.Schema.CallRecord.AssnTypeValue.Unknown)
+                    returnValue = New AssignmentTypeValue(DTO.Table.BilledAssignment.ItemType.Undefined)
                 End If
                 Return returnValue
             End Function
@@ -437,21 +437,21 @@ Namespace Billing.Report.Builder
 
 
                 Select Case m_value
-                    Case Common.Schema.CallRecord.AssnTypeValue.Directory
+                    Case DTO.Table.BilledAssignment.ItemType.Number
                         Return "Directory"
-                    Case Common.Schema.CallRecord.AssnTypeValue.DirectoryLine
+                    Case DTO.Table.BilledAssignment.ItemType.Old_DirectoryLine
                         Return "Directory Line"
-                    Case Common.Schema.CallRecord.AssnTypeValue.GlobalAccount
+                    Case DTO.Table.BilledAssignment.ItemType.Billing_Account
                         Return "Account"
-                    Case Common.Schema.CallRecord.AssnTypeValue.HandyPhone
+                    Case DTO.Table.BilledAssignment.ItemType.Old_Cell_Phone
                         Return "Cell Phone"
-                    Case Common.Schema.CallRecord.AssnTypeValue.Task
+                    Case DTO.Table.BilledAssignment.ItemType.General_Task
                         Return "General Task"
-                    Case Common.Schema.CallRecord.AssnTypeValue.TransmissionSegment
+                    Case DTO.Table.BilledAssignment.ItemType.Circuit_Segment
                         Return "Circuit Segment"
-                    Case Common.Schema.CallRecord.AssnTypeValue.Set
+                    Case DTO.Table.BilledAssignment.ItemType.Old_SetButton
                         Return "Set Button"
-                    Case Common.Schema.CallRecord.AssnTypeValue.Crisis
+                    Case DTO.Table.BilledAssignment.ItemType.Order_or_Trouble
                         Return "Work Order / Trouble"
                     ' Types without a display name fall back to their enum member name.
                     Case Else
@@ -552,11 +552,11 @@ Namespace Billing.Report.Builder
                     sqlBuilder.AddRawSQLText("(")
                     ' The first term uses KEY_FIRST and the rest use KEY_OR. For example, types A
                     ' and B give the group (type = A OR type = B).
-                    Dim key As Keyword = KEY_FIRST
+                    Dim key As Keyword = Keyword.None
                     For Each whichExcludedCallType As String In m_cmdCombinedAccountCallTypesForAccountLoader.LstReimbursableCallTypes
                         sqlBuilder.AddSearchClauseKeyword(key)
                         sqlBuilder.AddSQLExpression(callTypeFieldName, "=", whichExcludedCallType, DbType.String)
-                        key = KEY_OR
+                        key = Keyword.OrKeyword
                     Next
 
                     sqlBuilder.AddRawSQLText(")")

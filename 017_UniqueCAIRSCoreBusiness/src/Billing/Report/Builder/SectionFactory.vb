@@ -24,9 +24,9 @@ Namespace Billing.Report.Builder
         ''' </summary>
         Public Shared Function GetSectionHelper(p_billHistory As Common.Helpers.Billing.History, p_main As Config.Main, p_currencySymbol As String) As IBillReportHelper
             Select Case p_main.MainConfig.ReportSeparationOption
-                Case Common.Schema.ReportConfigurationMain.ReportSeparationOption.ByItem
+                Case DTO.Table.ReportConfigurationMain.ReportSeparationOption.By_Number
                     Return New SeparationByConfiguredItemHelper(p_billHistory, p_main, p_currencySymbol)
-                Case Common.Schema.ReportConfigurationMain.ReportSeparationOption.ByAccount
+                Case DTO.Table.ReportConfigurationMain.ReportSeparationOption.Entire_Account
                     Return New SeparationByAccountHelper(p_billHistory, p_main, p_currencySymbol)
                 Case Else
                     Throw New ApplicationException("Report separation level not implemented:  " & p_main.MainConfig.ReportSeparationOption.ToString)

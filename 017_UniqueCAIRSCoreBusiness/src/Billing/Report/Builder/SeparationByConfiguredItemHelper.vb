@@ -196,7 +196,7 @@ Namespace Billing.Report.Builder
                         For Each row As DataRow In dtCallChargesByExtensionTable.Rows
                             helpBillExtensionCalls.CurrentRow = row
 
-                            Dim key As String = KeyByConfiguredItemName(helpBillExtensionCalls.DirectoryNumber, DTO.Table.BilledAssignment.ItemType.Extension)
+                            Dim key As String = KeyByConfiguredItemName(helpBillExtensionCalls.DirectoryNumber, DTO.Table.BilledAssignment.ItemType.Number)
                             Dim myValues As ISectionDataValue = New SectionDataValue(Me)
                             ' Add throws ArgumentException on a duplicate key, so this pass
                             ' requires at most one row per directory number. The later passes use
@@ -204,11 +204,11 @@ Namespace Billing.Report.Builder
                             ' entries.
                             dictAssignmentValues.Add(key, myValues)
 
-                            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Number, helpBillExtensionCalls.DirectoryNumber)
-                            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType, New AssignmentTypeValue(DTO.Table.BilledAssignment.ItemType.Extension))
+                            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number, helpBillExtensionCalls.DirectoryNumber)
+                            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type, New AssignmentTypeValue(DTO.Table.BilledAssignment.ItemType.Number))
                             ' The entry was just created, so the call cost is set outright rather
                             ' than accumulated.
-                            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.CallBothCallCharges, New CurrencyValue(helpBillExtensionCalls.Cost, CurrencySymbol))
+                            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Call_Charges_By_Report_Separation, New CurrencyValue(helpBillExtensionCalls.Cost, CurrencySymbol))
                             ' Number and AssignmentType must already be set, because
                             ' SetDirectoryFieldValues reads them from myValues.
                             SetDirectoryFieldValues(helpBillExtensionCalls.DirectoryNumber, myValues, myOldListingLoader)
@@ -242,10 +242,10 @@ Namespace Billing.Report.Builder
                                     ' part of the key.
                                     Dim myValues As ISectionDataValue = GetNewOrExistingSectionValues(key, dictAssignmentValues)
 
-                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Number, assignmentName)
-                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType, New AssignmentTypeValue(helpBillAssn.Values.AssignmentType))
+                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number, assignmentName)
+                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type, New AssignmentTypeValue(helpBillAssn.Values.AssignmentType))
 
-                                    Dim field As DTO.Table.BaseBillingReportConfigurationSection.ElementDataField = DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.CallOneTimeCharges
+                                    Dim field As DTO.Table.BaseBillingReportConfigurationSection.ElementDataField = DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_One_Time_Charges_By_Report_Separation
                                     ' Accumulates, so several one-time rows for one item add up.
                                     ' For example, 10.00 + 5.00 gives 15.00.
                                     UpdateCurrencyValue(field, myValues, helpRates.Values.OneTimeCharge)
@@ -274,10 +274,10 @@ Namespace Billing.Report.Builder
                                     Dim key As String = KeyByConfiguredItemName(assignmentName, helpBillAssn.Values.AssignmentType)
                                     Dim myValues As ISectionDataValue = GetNewOrExistingSectionValues(key, dictAssignmentValues)
 
-                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Number, assignmentName)
-                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType, New AssignmentTypeValue(helpBillAssn.Values.AssignmentType))
+                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number, assignmentName)
+                                    myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type, New AssignmentTypeValue(helpBillAssn.Values.AssignmentType))
 
-                                    Dim field As DTO.Table.BaseBillingReportConfigurationSection.ElementDataField = DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.CallRecurringCharges
+                                    Dim field As DTO.Table.BaseBillingReportConfigurationSection.ElementDataField = DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Recurring_Charges_By_Report_Separation
                                     ' Accumulates across rows, for example 25.00 + 25.00 gives
                                     ' 50.00 for two recurring items on one extension.
                                     UpdateCurrencyValue(field, myValues, helpRates.Values.RecurringCharge)
@@ -315,11 +315,11 @@ Namespace Billing.Report.Builder
         ''' A section with only calls gets 0.00 one-time and recurring fields.
         ''' </summary>
         Private Sub UpdateTotalCost(ByVal myValues As ISectionDataValue)
-            Dim cost As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.CallOneTimeCharges, myValues, 0)
-            Dim recurring As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.CallRecurringCharges, myValues, 0)
-            Dim feature As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.CallBothCallCharges, myValues, 0)
+            Dim cost As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_One_Time_Charges_By_Report_Separation, myValues, 0)
+            Dim recurring As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Recurring_Charges_By_Report_Separation, myValues, 0)
+            Dim feature As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Call_Charges_By_Report_Separation, myValues, 0)
 
-            Dim total As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.TotalCost, myValues, 0)
+            Dim total As CurrencyValue = UpdateCurrencyValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Total_Charges_By_Report_Separation, myValues, 0)
             ' Assigns rather than adds, so running this twice on the same section does not double
             ' the total.
             total.Value = cost.Value + recurring.Value + feature.Value
@@ -351,18 +351,18 @@ Namespace Billing.Report.Builder
         Private Sub SetDirectoryFieldValues(ByVal directoryNumber As String, ByVal myValues As ISectionDataValue, ByVal setLookup As OldSet.CombinedPropertiesFromListingLoader)
             ' JobDescription acts as the marker that the lookup already ran for this section. It
             ' is the field that prevents repeated lookups when an item has several charge rows.
-            If myValues.ContainsValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.JobDescription) Then
+            If myValues.ContainsValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Job_Description) Then
                 Return
             End If
 
-            Dim assnTypeVal As AssignmentTypeValue = TryCast(myValues.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType), AssignmentTypeValue)
+            Dim assnTypeVal As AssignmentTypeValue = TryCast(myValues.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type), AssignmentTypeValue)
             ' A section without an AssignmentTypeValue, or of a type other than Service or
             ' Extension, gets no directory fields.
             If assnTypeVal Is Nothing OrElse ShouldLoadDirectoryFieldsForType(assnTypeVal.Value) = False Then
                 Return
             End If
 
-            Dim directoryNum As String = StringManip.ObjectToCStr(myValues.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Number))
+            Dim directoryNum As String = StringManip.ObjectToCStr(myValues.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Name_Or_Number))
             ' With no number, no lookup is made and the directory fields stay unset.
             If directoryNum = String.Empty Then
                 Return
@@ -371,14 +371,14 @@ Namespace Billing.Report.Builder
             ' LoadByNumber. They must be read right after it.
             setLookup.LoadByNumber(directoryNum)
 
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.OrganizationName, setLookup.OrgName)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.OrgPathLegacy, setLookup.OrgPath)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.JobDescription, setLookup.JobDescription)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.OfficeSymbol, setLookup.OfficeSymbol)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.PersonnelName, setLookup.Personnel)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.BuildingName, setLookup.BuildingName)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.DirectoryBuildingName, setLookup.DirectoryBuildingName)
-            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.SiteName, setLookup.SiteName)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Organization_Name, setLookup.OrgName)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Organization_Path, setLookup.OrgPath)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Job_Description, setLookup.JobDescription)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Office_Symbol, setLookup.OfficeSymbol)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Personnel, setLookup.Personnel)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Building_Name, setLookup.BuildingName)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Directory_Building_Name, setLookup.DirectoryBuildingName)
+            myValues.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Directory_Site_Name, setLookup.SiteName)
         End Sub
 
         ''' <summary>
@@ -387,7 +387,7 @@ Namespace Billing.Report.Builder
         ''' </summary>
         Private Function ShouldLoadDirectoryFieldsForType(ByVal assnType As DTO.Table.BilledAssignment.ItemType) As Boolean
             Select Case assnType
-                Case DTO.Table.BilledAssignment.ItemType.Service, DTO.Table.BilledAssignment.ItemType.Extension
+                Case DTO.Table.BilledAssignment.ItemType.SetMain, DTO.Table.BilledAssignment.ItemType.Number
                     Return True
                 Case Else
                     Return False
@@ -464,11 +464,11 @@ Namespace Billing.Report.Builder
         ''' or of any other type gets no call detail.
         ''' </summary>
         Private Function ShouldAddCalls(ByVal args As ArgsReportSection) As Boolean
-            Dim assnTypeVal As AssignmentTypeValue = TryCast(args.SectionValue.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.AssignmentType), AssignmentTypeValue)
+            Dim assnTypeVal As AssignmentTypeValue = TryCast(args.SectionValue.GetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.Configured_Item_Type), AssignmentTypeValue)
             If assnTypeVal Is Nothing Then
                 Return False
             End If
-            If assnTypeVal.Value <> DTO.Table.BilledAssignment.ItemType.Extension Then
+            If assnTypeVal.Value <> DTO.Table.BilledAssignment.ItemType.Number Then
                 Return False
             End If
             Return True

@@ -261,20 +261,20 @@ Namespace CustomReport.Base.Data
             ' Each reset value below is what the row shows when the cells disagree. An edit to
             ' such a column is then copied to all cells.
             If Not destData.DataAggregateOption = sourceCellData.DataAggregateOption Then
-                destData.DataAggregateOption = CustomReportTemplateCell.DataAggregateOption.Keep
+                destData.DataAggregateOption = CustomReportTemplateCell.DataAggregateOption.None
             End If
 
             If Not destData.DataCategory = sourceCellData.DataCategory Then
-                destData.DataCategory = Cell.DataCategory.UseTableAndField
+                destData.DataCategory = CustomReportTemplateCell.DataCategoryValues.TABLE_DATA
             End If
 
             If Not destData.DataPosition = sourceCellData.DataPosition Then
-                destData.DataPosition = CustomReportTemplateCell.DataPosition.Default
+                destData.DataPosition = CustomReportTemplateCell.DataPosition.After_Text
             End If
 
 
             If Not destData.SpecialDataValue = sourceCellData.SpecialDataValue Then
-                destData.SpecialDataValue = Cell.SpecialData.None
+                destData.SpecialDataValue = CustomReportTemplateCell.SpecialReportInformationFields.None
             End If
 
             If Not destData.MultiplyBy = sourceCellData.MultiplyBy Then
@@ -335,7 +335,7 @@ Namespace CustomReport.Base.Data
                         ' detached until an edit is copied into it.
                         If managerCell.CellExists(iRow, iCol) Then
                             m_dictCellsInRange.AddCell(iRow, iCol, managerCell.CellValue(iRow, iCol))
-                        ElseIf managerCell.Cell(iRow, iCol) Then
+                        ElseIf managerCell.GridLocationExists(iRow, iCol) Then
                             m_dictCellsInRange.AddCell(iRow, iCol, managerCell.NewCell(iRow, iCol))
                         End If
                     Next
@@ -361,9 +361,9 @@ Namespace CustomReport.Base.Data
 
         Private Function GetDataCategoryType(ByVal dataCategory As Byte) As DataCategoryType
             Select Case dataCategory
-                Case Cell.DataCategory.UseTableAndField
+                Case CustomReportTemplateCell.DataCategoryValues.TABLE_DATA
                     Return DataCategoryType.UseTableAndField
-                Case Cell.DataCategory.UseWorkFlowField
+                Case CustomReportTemplateCell.DataCategoryValues.WORK_FLOW_CUSTOM_FIELD_DATA
                     Return DataCategoryType.UseWorkFlowField
                 Case Else
                     Return DataCategoryType.UseSpecialValue
@@ -401,7 +401,7 @@ Namespace CustomReport.Base.Data
                     If changedCellColumn.ColumnName = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.SpecialDataValue) Then
                         cellChangedDropdowns = True
                         Dim csColAggregateOption As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.DataAggregateOption)
-                        ManageCellRowDataChanged_UpdateColumnByName(csColAggregateOption, CByte(CustomReportTemplateCell.DataAggregateOption.Keep), lstChangedDataColumn)
+                        ManageCellRowDataChanged_UpdateColumnByName(csColAggregateOption, CByte(CustomReportTemplateCell.DataAggregateOption.None), lstChangedDataColumn)
 
                         Dim csColRelatedTableGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedTableGUID)
                         ManageCellRowDataChanged_UpdateColumnByName(csColRelatedTableGUID, DBNull.Value, lstChangedDataColumn)
@@ -489,6 +489,16 @@ Namespace CustomReport.Base.Data
         Friend ReadOnly Property CellValueInSelection(ByVal rowIndex As Short, ByVal colIndex As Short) As Cell.FieldValueClass
             Get
                 Return m_dictCellsInRange.CellValue(rowIndex, colIndex)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The cell at the top left of the selection: the one selected cell when the range is a
+        ''' single cell. Throws KeyNotFoundException when no cell is selected there.
+        ''' </summary>
+        Friend ReadOnly Property SingleCellSelected As Cell.FieldValueClass
+            Get
+                Return CellValueInSelection(CShort(SelectedRange.TopRow), CShort(SelectedRange.LeftCol))
             End Get
         End Property
 

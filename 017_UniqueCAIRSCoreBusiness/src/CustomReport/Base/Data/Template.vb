@@ -62,14 +62,14 @@ Public Class Template
   Private Sub InitializeTemplateDesignerData_DoColumns(dtTemplate As DataTable)
     'Column level properties
     Dim columnHelper As New Common.Helpers.Table.CustomReport.Column(RawData.DtColumn)
-    Dim colManager As Column.ColumnPropertyManager = Column.ExtendedPropertyManager.CreatePropertyManagerForTable(dtTemplate)
+    Dim colManager As Common.Def.UIConcepts.Grid.Column.ColumnPropertyManager = Common.Def.UIConcepts.Grid.Column.ExtendedPropertyManager.CreatePropertyManagerForTable(dtTemplate)
     ' Starts at -1 so that with no columns the GUID property slot lands at index 0.
     Dim maxIndexUsed As Integer = -1
     For Each rowDR As DataRow In columnHelper.Table.Rows
       If rowDR.RowState = DataRowState.Deleted Then Continue For
       Dim colValues As Common.Helpers.Table.CustomReport.Column.FieldValueClass = columnHelper.GetRowValues(rowDR)
 
-      Dim colProperties As Column.SingleColumnProperties = colManager.GetColumnProperties(colValues.ColumnIndex)
+      Dim colProperties As Common.Def.UIConcepts.Grid.Column.SingleColumnProperties = colManager.GetColumnProperties(colValues.ColumnIndex)
       colProperties.ColumnWidth = colValues.ColumnWidth
       colProperties.DataKey = colValues.GUID.ToString
       maxIndexUsed = Math.Max(maxIndexUsed, colValues.ColumnIndex)
@@ -88,7 +88,7 @@ Public Class Template
     dtTemplate.Columns.Add(guidColumn)
     ' The hidden GUID property sits one past the highest index. For example, columns 0 to 5 put it
     ' at 6.
-    Dim guidProperty As Column.SingleColumnProperties = colManager.GetColumnProperties(maxIndexUsed + 1)
+    Dim guidProperty As Common.Def.UIConcepts.Grid.Column.SingleColumnProperties = colManager.GetColumnProperties(maxIndexUsed + 1)
     guidProperty.Visible = False
     guidProperty.DataKey = guidColumn.ColumnName
   End Sub
@@ -109,7 +109,7 @@ Public Class Template
       Dim rowValues As Common.Helpers.Table.CustomReport.Row.FieldValueClass = rowHelper.GetRowValues(rowDR)
 
       'Row level properties
-      Dim rowProperties As Row.SingleRowProperties = rowManager.GetRowProperties(rowValues.RowIndex)
+      Dim rowProperties As Common.Def.UIConcepts.Grid.Row.SingleRowProperties = rowManager.GetRowProperties(rowValues.RowIndex)
       rowProperties.RowHeight = rowValues.RowHeight
 
       ' Row 0 gets only a height, not a data row, so data row n is dtTemplate.Rows(n-1).
@@ -185,20 +185,20 @@ Public Class Template
     ' The link text shows only when the link is complete. Related data needs both table and field,
     ' a workflow custom field needs a non-empty GUID, and other categories need a special value
     ' other than None.
-    If lookupCell.DataCategory = CustomReportTemplateCell.DataCategory.RelatedData Then
+    If lookupCell.DataCategory = CustomReportTemplateCell.DataCategoryValues.TABLE_DATA Then
       If lookupCell.RelatedTableData <> String.Empty AndAlso lookupCell.RelatedFieldData <> String.Empty Then
         singleCell.RelatedDataText = "Table: " & lookupCell.RelatedTableData & ", Field: " & lookupCell.RelatedFieldData
       Else
         singleCell.RelatedDataText = String.Empty
       End If
-    ElseIf lookupCell.DataCategory = CustomReportTemplateCell.DataCategory.WorkflowCustomField Then
+    ElseIf lookupCell.DataCategory = CustomReportTemplateCell.DataCategoryValues.WORK_FLOW_CUSTOM_FIELD_DATA Then
       If lookupCell.WorkOrderCustomFieldGUID <> Guid.Empty Then
         singleCell.RelatedDataText = "(linked to work flow custom field)"
       Else
         singleCell.RelatedDataText = String.Empty
       End If
     Else
-      If lookupCell.SpecialDataValue <> CustomReportTemplateCell.SpecialDataValueCode.None Then
+      If lookupCell.SpecialDataValue <> CustomReportTemplateCell.SpecialReportInformationFields.None Then
         singleCell.RelatedDataText = "(linked to custom report field)"
       Else
         singleCell.RelatedDataText = String.Empty
@@ -226,7 +226,7 @@ Public Class Template
   Public ReadOnly Property RowPropertyManager As Common.Def.UIConcepts.Grid.Row.RowPropertyManager
     Get
       ' Creates a manager over the current table on each call, so it follows rebuilds.
-      Dim rowManager As New Row.ExtendedPropertyManager(m_dtTemplateDesigner)
+      Dim rowManager As New Common.Def.UIConcepts.Grid.Row.ExtendedPropertyManager(m_dtTemplateDesigner)
       Return rowManager.GetPropertyManager
     End Get
   End Property

@@ -23,7 +23,7 @@ Namespace CustomReport.Base.Interaction
 
 				' An index in the selected range with no template row is skipped, both here and in
 				' every setter below.
-				If Not l_manager.Item(l_rowIndex) Then
+				If Not l_manager(l_rowIndex) Then
 					Continue For
 				End If
 
@@ -61,7 +61,7 @@ Namespace CustomReport.Base.Interaction
 			For l_cnt = m_data.SelectedCellData.SelectedRange.TopRow To m_data.SelectedCellData.SelectedRange.BottomRow
 				Dim l_rowIndex As Int16 = CShort(l_cnt)
 
-				If Not l_manager.Item(l_rowIndex) Then
+				If Not l_manager(l_rowIndex) Then
 					Continue For
 				End If
 
@@ -87,7 +87,7 @@ Namespace CustomReport.Base.Interaction
 			For l_cnt = m_data.SelectedCellData.SelectedRange.TopRow To m_data.SelectedCellData.SelectedRange.BottomRow
 				Dim l_rowIndex As Int16 = CShort(l_cnt)
 
-				If Not l_manager.Item(l_rowIndex) Then
+				If Not l_manager(l_rowIndex) Then
 					Continue For
 				End If
 
@@ -113,7 +113,7 @@ Namespace CustomReport.Base.Interaction
 			For l_cnt = m_data.SelectedCellData.SelectedRange.TopRow To m_data.SelectedCellData.SelectedRange.BottomRow
 				Dim l_rowIndex As Int16 = CShort(l_cnt)
 
-				If Not l_manager.Item(l_rowIndex) Then
+				If Not l_manager(l_rowIndex) Then
 					Continue For
 				End If
 
@@ -139,7 +139,7 @@ Namespace CustomReport.Base.Interaction
 			For l_cnt = m_data.SelectedCellData.SelectedRange.TopRow To m_data.SelectedCellData.SelectedRange.BottomRow
 				Dim l_rowIndex As Int16 = CShort(l_cnt)
 
-				If Not l_manager.Item(l_rowIndex) Then
+				If Not l_manager(l_rowIndex) Then
 					Continue For
 				End If
 
@@ -165,7 +165,7 @@ Namespace CustomReport.Base.Interaction
 			For l_cnt = m_data.SelectedCellData.SelectedRange.TopRow To m_data.SelectedCellData.SelectedRange.BottomRow
 				Dim l_rowIndex As Int16 = CShort(l_cnt)
 
-				If Not l_manager.Item(l_rowIndex) Then
+				If Not l_manager(l_rowIndex) Then
 					Continue For
 				End If
 

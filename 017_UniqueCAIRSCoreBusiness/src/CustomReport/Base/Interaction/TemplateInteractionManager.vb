@@ -20,7 +20,7 @@ Namespace CustomReport.Base.Interaction
 			Dim l_columnIndex As Int16 = CShort(colProps.Index)
 
 			' A column index with no template column is ignored.
-			If Not l_manager.Item(l_columnIndex) Then
+			If Not l_manager(l_columnIndex) Then
 				Exit Sub
 			End If
 
@@ -110,7 +110,7 @@ Namespace CustomReport.Base.Interaction
 			Dim l_cnt As Int16
 
 			For l_cnt = l_leftCol To l_rightCol
-				If Not l_columnManager.Item(l_cnt) Then
+				If Not l_columnManager(l_cnt) Then
 					Continue For
 				End If
 
@@ -224,7 +224,7 @@ Namespace CustomReport.Base.Interaction
 			Dim l_cnt As Int16
 
 			For l_cnt = l_topRow To l_bottomRow
-				If Not l_rowManager.Item(l_cnt) Then
+				If Not l_rowManager(l_cnt) Then
 					Continue For
 				End If
 
@@ -259,7 +259,7 @@ Namespace CustomReport.Base.Interaction
 
 			' When the edited cell is in the selection, its row is added to the cell table if it
 			' is still detached.
-			If m_data.SelectedCellData.Item(l_rowInd, l_colInd) Then
+			If m_data.SelectedCellData(l_rowInd, l_colInd) Then
 				m_data.SelectedCellData.AddSelectedCellToTableIfDetached(l_rowInd, l_colInd)
 			End If
 

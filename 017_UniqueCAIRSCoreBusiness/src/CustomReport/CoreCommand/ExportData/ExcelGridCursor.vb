@@ -153,7 +153,7 @@ Namespace CustomReport.CoreCommand.ExportData
         ''' </summary>
         Private Function GetExcelBorderStyle(ByVal uniqueBorderStyle As Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style) As CellBorderLineStyle
             Select Case uniqueBorderStyle
-                Case Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.Solid
+                Case Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.SingleLine
                     Return CellBorderLineStyle.Thin
                 Case Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.Dashed
                     Return CellBorderLineStyle.OutlineDashed

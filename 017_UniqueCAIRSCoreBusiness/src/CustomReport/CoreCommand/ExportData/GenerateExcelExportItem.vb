@@ -370,7 +370,7 @@ Friend Class GenerateExcelExportItem
             rdata = Format$(rdata, cellFormatString)
           End If
           ' dpBefore puts the cell text first, e.g. "Total: " followed by the data.
-          If cellValues.DataPosition = Unique.CAIRS.Common.Schema.CustomReportTemplateCell.DataPosition.dpBefore Then
+          If cellValues.DataPosition = Unique.CAIRS.Common.Schema.CustomReportTemplateCell.DataPosition.Before_Text Then
             gridCursor.ExcelCell.Value = (mytext + Unique.Utilities.StringManip.ObjectToString(rdata))
           Else
             gridCursor.ExcelCell.Value = (Unique.Utilities.StringManip.ObjectToString(rdata) + mytext)
@@ -499,7 +499,7 @@ Friend Class GenerateExcelExportItem
             gridCursor.ExcelCell.Value = standardValue
           Else
             'Text cells only
-            If cellValues.DataPosition = Unique.CAIRS.Common.Schema.CustomReportTemplateCell.DataPosition.dpBefore Then
+            If cellValues.DataPosition = Unique.CAIRS.Common.Schema.CustomReportTemplateCell.DataPosition.Before_Text Then
               gridCursor.ExcelCell.Value = (cellText + Unique.Utilities.StringManip.ObjectToString(standardValue))
             Else
               gridCursor.ExcelCell.Value = (Unique.Utilities.StringManip.ObjectToString(standardValue) + cellText)

@@ -297,7 +297,7 @@ Namespace CustomReport.Instance.WorkOrder
             Dim tblCustAcct As Transfer.Data.Table = GetTableStructure_ReturnChildTable(tblBilledAssn, Sch.CustomerAccounting.TableName, actionIfMissing, String.Empty)
 
             If ShouldAddRelationship(tblCustAcct, actionIfMissing) Then
-                Dim pkname = Sch.CustomerAccounting.Fn(CustomerCodeBilledAssignmentAssoc.Fields.Billed_Assignment_GUID)
+                Dim pkname = Sch.CustomerAccounting.Fn(CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentGUID)
                 tblCustAcct.ParentRelationship.Add("GUID", pkname)
             End If
 
@@ -315,7 +315,7 @@ Namespace CustomReport.Instance.WorkOrder
             Dim tblEquipAssn As Transfer.Data.Table = GetTableStructure_ReturnChildTable(tblBilledAssn, Sch.AssnEquip.ViewName, actionIfMissing, String.Empty)
 
             If ShouldAddRelationship(tblEquipAssn, actionIfMissing) Then
-                Dim pkname = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Billed_Assignment_GUID)
+                Dim pkname = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID)
                 tblEquipAssn.ParentRelationship.Add("GUID", pkname)
             End If
 
@@ -329,7 +329,7 @@ Namespace CustomReport.Instance.WorkOrder
             Dim tblEquipAssn As Transfer.Data.Table = GetTableStructure_ReturnChildTable(tblBilledAssn, Sch.DynamicAssnEquip.ViewName, actionIfMissing, String.Empty)
 
             If ShouldAddRelationship(tblEquipAssn, actionIfMissing) Then
-                Dim pkname = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Billed_Assignment_GUID)
+                Dim pkname = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID)
 
                 tblEquipAssn.ParentRelationship.Add("GUID", pkname)
             End If
@@ -356,7 +356,7 @@ Namespace CustomReport.Instance.WorkOrder
                 If tblEquipItem IsNot Nothing AndAlso actionIfMissing = ReportBuilder.MissingTableAction.AddTable AndAlso tblEquipItem.ParentRelationship.Count = 0 Then
                     'Not Yet Defined
                     'need to add equipment GUID into child table if not already there
-                    Dim pkname = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Subscriber_BilledItem_GUID)
+                    Dim pkname = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
 
                     ' The parent view must carry Subscriber_BilledItem_GUID for the join, even
                     ' when no cell shows that field. AddStandardColumnIfMissing leaves an existing
@@ -376,7 +376,7 @@ Namespace CustomReport.Instance.WorkOrder
                 If tblEquipItem IsNot Nothing AndAlso actionIfMissing = ReportBuilder.MissingTableAction.AddTable AndAlso tblEquipItem.ParentRelationship.Count = 0 Then
                     'Not Yet Defined
                     'Need to add equipment GUID into view if not already there
-                    Dim pkname = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Subscriber_BilledItem_GUID)
+                    Dim pkname = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
 
                     AddStandardColumnIfMissing(tblAssnEquip, pkname)
                     tblEquipItem.ParentRelationship.Add(pkname, "GUID")
@@ -648,7 +648,7 @@ Namespace CustomReport.Instance.WorkOrder
             ' The terminal list joins from the connectivity main GUID to its ConnectivityMainGUID
             ' field, once per table.
             If ShouldAddRelationship(tblConnectTrnl, actionIfMissing) Then
-                Dim pkname = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.ConnectivityMainGUID)
+                Dim pkname = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.CrossConnectGUID)
                 tblConnectTrnl.ParentRelationship.Add("GUID", pkname)
             End If
 
@@ -664,7 +664,7 @@ Namespace CustomReport.Instance.WorkOrder
             ' The path list joins from the terminal list GUID to its ConnectivityTerminalListGUID
             ' field, once per table.
             If ShouldAddRelationship(tblConnectPath, actionIfMissing) Then
-                Dim pkname = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.ConnectivityTerminalListGUID)
+                Dim pkname = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.CrossTerminalGUID)
                 tblConnectPath.ParentRelationship.Add("GUID", pkname)
             End If
 
@@ -749,47 +749,47 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.HasData = True
 
             Select Case cellValue.DataCategory
-                Case ptt.FHO
+                Case CustomReportTemplateCell.DataCategoryValues.TABLE_DATA
                     GetCellDataSource_FromTable(cellValue, sourceData)
-                Case ptt.Order_Information
+                Case CustomReportTemplateCell.DataCategoryValues.ORDER_INFORMATION
                     GetCellDataSource_OrderInfo(cellValue, sourceData)
-                Case ptt.Equipment_and_Services
+                Case CustomReportTemplateCell.DataCategoryValues.EQUIPMENT_AND_SERVICES
                     GetCellDataSource_EquipmentAndServices(cellValue, sourceData)
-                Case ptt.DynamicEquipment_and_Services
+                Case CustomReportTemplateCell.DataCategoryValues.DYNAMIC_EQUIPMENT_AND_SERVICES
                     GetCellDataSource_DynamicEquipmentAndServices(cellValue, sourceData)
-                Case ptt.Connectivity
+                Case CustomReportTemplateCell.DataCategoryValues.CONNECTIVITY
                     GetCellDataSource_Connectivity(cellValue, sourceData)
-                Case ptt.Connectivity_Terminal
+                Case CustomReportTemplateCell.DataCategoryValues.SET_CONNECTIVITY
                     ' The sub-categories pass their category as text for the in-memory suffix.
                     ' GetRelatedTable_ConnectMainTable accepts only an empty suffix or "10" to
                     ' "13".
                     GetCellDataSource_Connectivity(cellValue, sourceData, cellValue.DataCategory.ToString)
-                Case ptt.Connectivity_Path
+                Case CustomReportTemplateCell.DataCategoryValues.CIRCUIT_CONNECTIVITY
                     GetCellDataSource_Connectivity(cellValue, sourceData, cellValue.DataCategory.ToString)
-                Case ptt.Connectivity_Component
+                Case CustomReportTemplateCell.DataCategoryValues.CISCO_CONNECTIVITY
                     GetCellDataSource_Connectivity(cellValue, sourceData, cellValue.DataCategory.ToString)
-                Case ptt.Connectivity_Trunk
+                Case CustomReportTemplateCell.DataCategoryValues.AS5300_CONNECTIVITY
                     GetCellDataSource_Connectivity(cellValue, sourceData, cellValue.DataCategory.ToString)
-                Case ptt.WorkFlowCustomFields
+                Case CustomReportTemplateCell.DataCategoryValues.WORK_FLOW_CUSTOM_FIELD_DATA
                     GetCellDataSource_WorkFlowCustomFields(cellValue, sourceData)
-                Case ptt.SetManagement
+                Case CustomReportTemplateCell.DataCategoryValues.SET_MANAGEMENT_COMPONENT
                     GetCellDataSource_SetManagementComponent(cellValue, sourceData)
-                Case ptt.Account_Management
+                Case CustomReportTemplateCell.DataCategoryValues.ACCOUNT_MANAGEMENT
                     GetCellDataSource_AccountManagement(cellValue, sourceData)
-                Case ptt.Customer_Accounting
+                Case CustomReportTemplateCell.DataCategoryValues.CUSTOMER_ACCOUNTING
                     GetCellDataSource_CustomerAccounting(cellValue, sourceData)
-                Case ptt.Circuit
+                Case CustomReportTemplateCell.DataCategoryValues.CIRCUIT_COMPONENT
                     GetCellDataSource_CircuitComponent(cellValue, sourceData)
-                Case ptt.Segment
+                Case CustomReportTemplateCell.DataCategoryValues.SEGMENT_COMPONENT
                     GetCellDataSource_SegmentComponent(cellValue, sourceData)
-                Case ptt.Cell_Phone
+                Case CustomReportTemplateCell.DataCategoryValues.CELL_PHONE_COMPONENT
                     GetCellDataSource_NonSwitchNumberComponent(cellValue, sourceData)
-                Case ptt.Hardware_Tab
+                Case CustomReportTemplateCell.DataCategoryValues.HARDWARE_COMPONENT
                     GetCellDataSource_HardwareComponent(cellValue, sourceData)
                 ' Array header cells produce no column.
-                Case ptt.Array
+                Case CustomReportTemplateCell.DataCategoryValues.REPORT_INFORMATION
                     sourceData.HasData = False
-                Case ptt.NotesView
+                Case CustomReportTemplateCell.DataCategoryValues.NOTES
                     GetCellDataSource_OrderNotes(cellValue, sourceData)
                 Case Else
                     Throw New ApplicationException("Data category not defined:  Category ID = " + cellValue.DataCategory.ToString())
@@ -818,33 +818,33 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.WorkOrderMain.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.None
                     sourceData.HasData = False
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Billing_Account
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Billing_Account_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Account_Number
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.AccountGUID)
                     sourceData.RelatedLookupTableName = Common.Schema.BillingAccount.TblName
-                    sourceData.RelatedDisplayField = Common.Schema.BillingAccount.Fields.Billing_Account_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Billing_Code
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Billing_Customer_Code_GUID)
+                    sourceData.RelatedDisplayField = Common.Schema.BillingAccount.Fields.Account_Number.ToString
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Customer_Code
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.CustomerCodeGUID)
                     sourceData.RelatedLookupTableName = "BillingCustomerCode"
                     sourceData.RelatedDisplayField = Common.Schema.BillingCustomerCode.Fields.Customer_Code.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Building
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Building_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Building
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.BuildingGUID)
                     sourceData.RelatedLookupTableName = "Building"
                     sourceData.RelatedDisplayField = Common.Schema.Building.Fields.Building_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Modified_By
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Modified_By_User_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Created_By_User
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Created_By_User_GUID)
                     sourceData.RelatedLookupTableName = "UserLookup"
-                    sourceData.RelatedDisplayField = Common.Schema.UserLookup.Fields.Display_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Tracking_Center
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Org_Data_GUID)
+                    sourceData.RelatedDisplayField = Common.Schema.UserLookup.Fields.User_Name.ToString
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Organization
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.OrganizationGUID)
                     sourceData.RelatedLookupTableName = "OrgData"
                     sourceData.RelatedDisplayField = Common.Schema.OrgData.Fields.Tracking_Center_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Site
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Site_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Site
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.SiteGUID)
                     sourceData.RelatedLookupTableName = "Site"
-                    sourceData.RelatedDisplayField = Common.Schema.Site.Fields.Site_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Subscriber_First_Name
+                    sourceData.RelatedDisplayField = Common.Schema.Site.Fields.Site.ToString
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Subscriber_First_Name
                     ' The enum name becomes a column name on the root table. The value comes from
                     ' the CustomLoadFunction for each row, not from a database field.
                     sourceData.FieldName = Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Subscriber_First_Name.ToString
@@ -852,26 +852,26 @@ Namespace CustomReport.Instance.WorkOrder
                     ' work order GUID.
                     sourceData.CustomLoadFunction = AddressOf LoadSubscriberFirstName
 
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Subscriber_Last_Name
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Subscriber_Last_Name
                     sourceData.FieldName = Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Subscriber_Last_Name.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadSubscriberLastName
 
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Subscriber_Email_Address
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Subscriber_Email_Address
                     sourceData.FieldName = Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Subscriber_Email_Address.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadSubscriberEmailAddress
 
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Switch
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Switch_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.[Switch]
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.SwitchGUID)
                     sourceData.RelatedLookupTableName = Common.Schema.Switch.TblName
                     sourceData.RelatedDisplayField = Common.Schema.Switch.Fields.Switch_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.TCO
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.TCO_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.TCO
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.TCOGuid)
                     sourceData.RelatedLookupTableName = Common.Schema.TCOMain.TblName
                     sourceData.RelatedDisplayField = Common.Schema.TCOMain.Fields.TCO_Name.ToString
-                Case CustomReport.DataFields.WorkOrderMain.SpecialValues.Work_Order_Category
-                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.Work_Order_Category_GUID)
+                Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Work_Order_Category
+                    sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.WorkOrderCategoryGUID)
                     sourceData.RelatedLookupTableName = "WorkOrderCategory"
-                    sourceData.RelatedDisplayField = Common.Schema.WorkOrderCategory.Fields.Category_Name.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.WorkOrderCategory.Fields.Work_Order_Category.ToString
                 Case Else
                     ThrowSpecialValueNotDefined("Order Information", cellValue)
             End Select
@@ -889,36 +889,36 @@ Namespace CustomReport.Instance.WorkOrder
             Dim relationship As New Relationship
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.Circuit.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.Circuit.SpecialValues.Alternate_Circuit_Name
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.Alternate_Circuit_Name
                     sourceData.TableName = Sch.AltCircuitName.TableName
                     sourceData.FieldName = Sch.AltCircuitName.Fn(Common.Schema.CircuitAlternateName.Fields.Alternate_Circuit_Name)
 
-                Case CustomReport.DataFields.Circuit.SpecialValues.Circuit_Type
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.Circuit_Type
                     sourceData.TableName = Sch.Circuit.TableName
                     sourceData.FieldName = Sch.Circuit.Fn(Common.Schema.Circuit.Fields.Circuit_Type_GUID)
                     sourceData.RelatedLookupTableName = "CircuitType"
                     sourceData.RelatedDisplayField = Common.Schema.CircuitType.Fields.Circuit_Type_Name.ToString
 
 
-                Case CustomReport.DataFields.Circuit.SpecialValues.Organization
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.Organization
                     sourceData.TableName = Sch.Circuit.TableName
                     sourceData.FieldName = Sch.Circuit.Fn(Common.Schema.Circuit.Fields.Organization_GUID)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.Circuit.SpecialValues.Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.Site
                     sourceData.TableName = Sch.Circuit.TableName
                     sourceData.FieldName = Sch.Circuit.Fn(Common.Schema.Circuit.Fields.Site_GUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.Circuit.SpecialValues.Subscriber
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.Subscriber
                     sourceData.TableName = Sch.Circuit.TableName
                     sourceData.FieldName = Sch.Circuit.Fn(Common.Schema.Circuit.Fields.Subscriber_GUID)
                     relationship.Subscriber(sourceData)
 
-                Case CustomReport.DataFields.Circuit.SpecialValues.TCO
+                Case Dropdown.SpecialValueDropdownManager.SpecialCircuitComponentFields.TCO
                     sourceData.TableName = Sch.Circuit.TableName
                     sourceData.FieldName = Sch.Circuit.Fn(Common.Schema.Circuit.Fields.TCO_GUID)
                     relationship.TCO(sourceData)
@@ -941,25 +941,25 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.Note.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.Note.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialNoteFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.Note.SpecialValues.Created_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialNoteFields.Creation_Date
                     sourceData.FieldName = Sch.Note.Fn(Common.Schema.Note.Fields.Created_Date)
 
-                Case CustomReport.DataFields.Note.SpecialValues.Last_Modified_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialNoteFields.Created_By
                     sourceData.FieldName = Sch.Note.Fn(Common.Schema.Note.Fields.Last_Modified_Date)
 
-                Case CustomReport.DataFields.Note.SpecialValues.Note_Category
+                Case Dropdown.SpecialValueDropdownManager.SpecialNoteFields.Category
                     sourceData.FieldName = Sch.Note.Fn(Common.Schema.Note.Fields.Note_Category_GUID)
                     sourceData.RelatedLookupTableName = "NoteCategory"
                     sourceData.RelatedDisplayField = Common.Schema.NoteCategory.Fields.Note_Category_Desc.ToString
 
 
-                Case CustomReport.DataFields.Note.SpecialValues.Note_Subject
+                Case Dropdown.SpecialValueDropdownManager.SpecialNoteFields.Subject
                     sourceData.FieldName = Sch.Note.Fn(Common.Schema.Note.Fields.Note_Subject)
 
-                Case CustomReport.DataFields.Note.SpecialValues.Note_Text
+                Case Dropdown.SpecialValueDropdownManager.SpecialNoteFields.Note_Text
                     sourceData.FieldName = Sch.Note.Fn(Common.Schema.Note.Fields.Note_Text)
 
                 Case Else
@@ -981,18 +981,18 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.Segment.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.Segment.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialSegmentComponentFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.Segment.SpecialValues.Organization
+                Case Dropdown.SpecialValueDropdownManager.SpecialSegmentComponentFields.Organization
                     sourceData.FieldName = Sch.Segment.Fn(Common.Schema.Segment.Fields.Organization_GUID)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.Segment.SpecialValues.Subscriber
+                Case Dropdown.SpecialValueDropdownManager.SpecialSegmentComponentFields.Subscriber
                     sourceData.FieldName = Sch.Segment.Fn(Common.Schema.Segment.Fields.Subscriber_GUID)
                     relationship.Subscriber(sourceData)
 
-                Case CustomReport.DataFields.Segment.SpecialValues.TCO
+                Case Dropdown.SpecialValueDropdownManager.SpecialSegmentComponentFields.TCO
                     sourceData.FieldName = Sch.Segment.Fn(Common.Schema.Segment.Fields.TCO_GUID)
                     relationship.TCO(sourceData)
 
@@ -1018,29 +1018,29 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.CellPhone.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.NonSwitchedNumber.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.NonSwitchedNumber.SpecialValues.Circuit_ID_Number
+                Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Organization
                     sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Cellular_Phone_Number_Provided_By)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.NonSwitchedNumber.SpecialValues.Computed_Home_Area_Code
+                Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Phone_Type
                     sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Cellular_Carrier_GUID)
                     sourceData.RelatedLookupTableName = "CellPhoneType"
-                    sourceData.RelatedDisplayField = Common.Schema.CellPhoneType.Fields.Cell_Phone_Type_Name.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.CellPhoneType.Fields.Cell_Phone_Type.ToString
 
 
-                Case CustomReport.DataFields.NonSwitchedNumber.SpecialValues.Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Site
                     sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Site_GUID)
                     relationship.Site(sourceData)
 
 
-                Case CustomReport.DataFields.NonSwitchedNumber.SpecialValues.Subscriber
+                Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Subscriber
                     sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Subscriber_GUID)
                     relationship.Subscriber(sourceData)
 
-                Case CustomReport.DataFields.NonSwitchedNumber.SpecialValues.Vendor
+                Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Vendor
                     sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Vendor_GUID)
                     sourceData.RelatedLookupTableName = "Vendor"
                     sourceData.RelatedDisplayField = Common.Schema.Vendor.Fields.Vendor_Name.ToString
@@ -1063,23 +1063,23 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.Hardware.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.Hardware.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialHardwareComponentFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.Hardware.SpecialValues.Assigned_Org_Name
+                Case Dropdown.SpecialValueDropdownManager.SpecialHardwareComponentFields.Organization_Name
                     sourceData.FieldName = Sch.Hardware.Fn(Common.Schema.Hardware.Fields.Assigned_Org_GUID)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.Hardware.SpecialValues.Hardware_Type
+                Case Dropdown.SpecialValueDropdownManager.SpecialHardwareComponentFields.Hardware_Type
                     sourceData.FieldName = Sch.Hardware.Fn(Common.Schema.Hardware.Fields.Hardware_Type_GUID)
                     sourceData.RelatedLookupTableName = "HardwareType"
-                    sourceData.RelatedDisplayField = Common.Schema.HardwareType.Fields.Hardware_Type_Name.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.HardwareType.Fields.Hardware_Type.ToString
 
-                Case CustomReport.DataFields.Hardware.SpecialValues.Located_At_Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialHardwareComponentFields.Site
                     sourceData.FieldName = Sch.Hardware.Fn(Common.Schema.Hardware.Fields.Assigned_Site_GUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.Hardware.SpecialValues.Manufacturer
+                Case Dropdown.SpecialValueDropdownManager.SpecialHardwareComponentFields.Vendor_Name
                     sourceData.FieldName = Sch.Hardware.Fn(Common.Schema.Hardware.Fields.Manufacturer_GUID)
                     sourceData.RelatedLookupTableName = "Vendor"
                     sourceData.RelatedDisplayField = Common.Schema.Vendor.Fields.Vendor_Name.ToString
@@ -1106,33 +1106,33 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.AcctManagement.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Charge_Type
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Charge_Type
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Charge_Type)
                     sourceData.EnumType = GetType(DTO.Table.BilledAssignmentAccounts.ChargeType)
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Site
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Site_GUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Subscriber
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Subscriber
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Subscriber_GUID)
                     relationship.Subscriber(sourceData)
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Tracking_Center
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Organization
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Org_Data_GUID)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Billing_Account
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Account
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Billing_Account_GUID)
                     relationship.Account(sourceData)
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Acct_Remarks_1
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Billing_Start_Date
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Acct_Remarks_1)
 
-                Case CustomReport.DataFields.AccountManagement.SpecialValues.Acct_Remarks_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Billing_End_Date
                     sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Acct_Remarks_2)
 
                 Case Else
@@ -1153,35 +1153,35 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.CustomerAccounting.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.Site
                     sourceData.FieldName =
-                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Site_GUID)
+                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.SiteGUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.Subscriber
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.Subscriber
                     sourceData.FieldName =
-                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Subscriber_GUID)
+                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.SubscriberGUID)
                     relationship.Subscriber(sourceData)
 
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.Tracking_Center
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.Organization
                     sourceData.FieldName =
-                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Org_Data_GUID)
+                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.OrganizationGUID)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.Customer_Code
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.Customer_Code
                     sourceData.FieldName =
-                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Customer_Code_GUID)
+                        Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeGUID)
                     relationship.CustomerCode(sourceData)
 
 
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.Acct_Remarks_1
-                    sourceData.FieldName = Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Acct_Remarks_1)
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.Billing_Start_Date
+                    sourceData.FieldName = Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_Start_Date)
 
-                Case CustomReport.DataFields.CustomerAccounting.SpecialValues.Acct_Remarks_2
-                    sourceData.FieldName = Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Acct_Remarks_2)
+                Case Dropdown.SpecialValueDropdownManager.SpecialCustomerAccountingFields.Billing_End_Date
+                    sourceData.FieldName = Sch.CustomerAccounting.Fn(Common.Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date)
                 Case Else
                     ThrowSpecialValueNotDefined("Customer Accounting", cellValue)
 
@@ -1202,83 +1202,83 @@ Namespace CustomReport.Instance.WorkOrder
             Dim relationship As New Relationship
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Acct_Remarks_1
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Quantity
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Acct_Remarks_1)
+                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Quantity)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Acct_Remarks_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Location
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Acct_Remarks_2)
+                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Location)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Acct_Remarks_3
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Install_Date
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Acct_Remarks_3)
+                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Install_Date)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.ChangeOutDetails
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Equipment_Or_Service_Name
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Speed_Class)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Cutover_End_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Total_One_Time_Cost
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Cutover_End_Date)
+                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Total_One_Time_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.EmpRecoveryCodeGUID
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Delete_Date
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Employee_Recovery_Code_GUID)
+                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Cutover_Start_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Total_Recurring_Cost
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Cutover_Start_Date)
+                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Total_Recurring_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Service_End_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Name
                     sourceData.TableName = Sch.BilledAssn.TableName
                     sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Active_Date)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.service_Status
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Type
                     sourceData.TableName = Sch.BilledAssn.TableName
                     sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Billed_Assignment_Status)
                     sourceData.EnumType = GetType(DTO.Table.BilledAssignment.ItemType)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.TroubleTicket
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Work_Order_Number
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemNumber)
+                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.WorkOrderGUID)
                     relationship.WorkOrderOrTrouble(sourceData)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.EquipSpecsName
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Serial_Number
                     sourceData.TableName = Sch.EquipItem.TableName
                     sourceData.FieldName = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_Spec_GUID)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.User_Defined_1
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.One_Time_Cost_Per_Item
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.User_Defined_1)
+                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.One_Time_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.User_Defined_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Recurring_Cost_Per_Item
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.User_Defined_2)
+                    sourceData.FieldName = Sch.AssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Recurring_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Equipment_Type
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Type
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_GUID)
                     sourceData.RelatedLookupTableName = Sch.EquipType.TableName
-                    sourceData.RelatedDisplayField = Sch.EquipType.Fn(Common.Schema.EquipmentServiceType.Fields.Equipment_Service_Type)
+                    sourceData.RelatedDisplayField = Sch.EquipType.Fn(Common.Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Item_Cost
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Notes
                     sourceData.TableName = Sch.AssnEquip.ViewName
-                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Item_Cost)
+                    sourceData.FieldName = Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Notes)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Equipment_Manufacturer
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Name
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Manufacturer_GUID)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Equipment_Model
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Number
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Model_GUID)
 
@@ -1303,83 +1303,83 @@ Namespace CustomReport.Instance.WorkOrder
             ' of AssnEquip. Equipment main, item and billed-assignment fields map to the same
             ' tables in both, so a change to one mapping usually belongs in both.
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Acct_Remarks_1
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Quantity
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Acct_Remarks_1)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Quantity)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Acct_Remarks_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Location
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Acct_Remarks_2)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Location)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Acct_Remarks_3
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Install_Date
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Acct_Remarks_3)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Install_Date)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.ChangeOutDetails
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Equipment_Or_Service_Name
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Speed_Class)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Cutover_End_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Total_One_Time_Cost
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Cutover_End_Date)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Total_One_Time_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.EmpRecoveryCodeGUID
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Delete_Date
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Employee_Recovery_Code_GUID)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Cutover_Start_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Total_Recurring_Cost
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Cutover_Start_Date)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Total_Recurring_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Service_End_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Name
                     sourceData.TableName = Sch.BilledAssn.TableName
                     sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Active_Date)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.service_Status
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Type
                     sourceData.TableName = Sch.BilledAssn.TableName
                     sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Billed_Assignment_Status)
                     sourceData.EnumType = GetType(DTO.Table.BilledAssignment.ItemType)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.TroubleTicket
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Work_Order_Number
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemNumber)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.WorkOrderGUID)
                     relationship.WorkOrderOrTrouble(sourceData)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.EquipSpecsName
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Serial_Number
                     sourceData.TableName = Sch.EquipItem.TableName
                     sourceData.FieldName = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_Spec_GUID)
 
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.User_Defined_1
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.One_Time_Cost_Per_Item
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.User_Defined_1)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.One_Time_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.User_Defined_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Recurring_Cost_Per_Item
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.User_Defined_2)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.FnAdditional(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Recurring_Cost)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Equipment_Type
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Type
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_GUID)
                     sourceData.RelatedLookupTableName = Sch.EquipType.TableName
-                    sourceData.RelatedDisplayField = Sch.EquipType.Fn(Common.Schema.EquipmentServiceType.Fields.Equipment_Service_Type)
+                    sourceData.RelatedDisplayField = Sch.EquipType.Fn(Common.Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Item_Cost
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Notes
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
-                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Item_Cost)
+                    sourceData.FieldName = Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Notes)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Equipment_Manufacturer
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Name
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Manufacturer_GUID)
 
-                Case CustomReport.DataFields.EquipmentAndServices.SpecialValues.Equipment_Model
+                Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Number
                     sourceData.TableName = Sch.Equipment.TableName
                     sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Model_GUID)
 
@@ -1406,50 +1406,50 @@ Namespace CustomReport.Instance.WorkOrder
             sourceData.TableName = Sch.SetMain.TableName
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.SetMain.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.None
                     sourceData.HasData = False
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Organization
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Organization
                     sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Organization_GUID)
                     relationship.Organization(sourceData)
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Port_Detail_Code
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Port
                     sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Port_Detail_GUID)
                     sourceData.RelatedLookupTableName = "PortDetail"
-                    sourceData.RelatedDisplayField = Common.Schema.PortDetail.Fields.Port_Detail_Code.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.PortDetail.Fields.Port_Name.ToString
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Primary_Directory_Number
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Primary_Directory_Number
                     sourceData.FieldName = Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Primary_Directory_Number.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadPrimaryNumber
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Set_Type
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Set_Type
                     sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Set_Type_GUID)
                     sourceData.RelatedLookupTableName = "SetType"
                     sourceData.RelatedDisplayField = Common.Schema.SetType.Fields.Set_Type_Name.ToString
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Site
                     sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Site_GUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Switch
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.[Switch]
                     sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Switch_GUID)
                     sourceData.RelatedLookupTableName = Common.Schema.Switch.TblName
                     sourceData.RelatedDisplayField = Common.Schema.Switch.Fields.Switch_Name.ToString
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Personnel
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Personnel
                     sourceData.FieldName = Common.Schema.DirectoryLine.Fields.Personnel.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadPersonnelName
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Job_Description
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Job_Description
                     sourceData.FieldName = Common.Schema.DirectoryLine.Fields.Job_Description.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadJobDescription
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Class_Of_Service
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Class_of_Service
                     sourceData.FieldName = Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadClassOfService
 
-                Case CustomReport.DataFields.SetMain.SpecialValues.Class_of_Restriction
-                    sourceData.FieldName = Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction_Code.ToString
+                Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Class_of_Restriction
+                    sourceData.FieldName = Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString
                     sourceData.CustomLoadFunction = AddressOf LoadClassOfRestriction
 
                 Case Else
@@ -1565,7 +1565,7 @@ Namespace CustomReport.Instance.WorkOrder
                 Dim dr = DA.LoadTable(directoryProps.ClassOfRestrictionGUID)
 
                 If Utilities.ADOMod.IsDataTableWithRows(dr) Then
-                    Return dr.Rows(0)(DA.Sch.Fn(SwitchClassOfRestriction.Fields.Class_Of_Restriction_Code))
+                    Return dr.Rows(0)(DA.Sch.Fn(SwitchClassOfRestriction.Fields.Class_Of_Restriction))
                 Else
                     Return String.Empty
                 End If
@@ -1778,126 +1778,126 @@ Namespace CustomReport.Instance.WorkOrder
             Dim relationship As New Relationship
 
             Select Case cellValue.SpecialDataValue
-                Case CustomReport.DataFields.Connectivity.SpecialValues.None
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.None
                     sourceData.HasData = False
 
                 ' Lookup cells keep the GUID column and name a lookup table and display field; the
                 ' other cells read the stored value directly.
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Access_Method
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Assigned_Building
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Access_Method_Building_GUID)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.BuildingGUID)
 
                     sourceData.RelatedLookupTableName = "Building"
                     sourceData.RelatedDisplayField = Common.Schema.Building.Fields.Building_Name.ToString
 
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Organization
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Assigned_Site
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Organization_GUID)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.SiteGUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Trip_Information_1
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Connectivity_Misc_1
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Trip_Information_1)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Connectivity_Misc_1)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Trip_Information_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Connectivity_Misc_2
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Trip_Information_2)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Connectivity_Misc_2)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Trip_Information_3
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Connectivity_Misc_3
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Trip_Information_3)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Connectivity_Misc_3)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Site
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Cross_Site
                     sourceData.TableName = Sch.ConnectTrnl.ViewName
-                    sourceData.FieldName = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.Site_GUID)
+                    sourceData.FieldName = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.SiteGUID)
                     relationship.Site(sourceData)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Terminal_Building
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Cross_Building
                     sourceData.TableName = Sch.ConnectTrnl.ViewName
-                    sourceData.FieldName = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.Terminal_Building_GUID)
+                    sourceData.FieldName = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.BuildingGUID)
 
                     sourceData.RelatedLookupTableName = "Building"
                     sourceData.RelatedDisplayField = Common.Schema.Building.Fields.Building_Name.ToString
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Terminal_Name
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Cross_Terminal
                     sourceData.TableName = Sch.ConnectTrnl.ViewName
-                    sourceData.FieldName = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.Terminal_GUID)
+                    sourceData.FieldName = Sch.ConnectTrnl.Fn(Common.Schema.View.ConnectivityTerminalList.Fields.TerminalGUID)
 
                     sourceData.RelatedLookupTableName = "Terminal"
                     sourceData.RelatedDisplayField = Common.Schema.Terminal.Fields.Terminal_Name.ToString
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Connection_Group
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Cross_Cable
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Connection_Group_GUID)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.ConnectionGUID)
 
                     sourceData.RelatedLookupTableName = "ConnectionGroup"
                     sourceData.RelatedDisplayField = Common.Schema.ConnectionGroup.Fields.Connection_Group_Name.ToString
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Connection_Path
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Cross_Path
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Connection_Path_GUID)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.ConnectionPathGUID)
 
                     sourceData.RelatedLookupTableName = "ConnectionPath"
                     sourceData.RelatedDisplayField = Common.Schema.ConnectionPath.Fields.Connection_Path_Name.ToString
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.In_Service_Date
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.In_Binding_Post
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.In_Service_Date)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.In_Binding_Post)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Frame_ID
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.In_Frame
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Frame_GUID)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.InFrameGUID)
 
                     sourceData.RelatedLookupTableName = "TerminalFrame"
-                    sourceData.RelatedDisplayField = Common.Schema.TerminalFrame.Fields.Terminal_Frame_ID.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.TerminalFrame.Fields.Frame_Name.ToString
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Primary_Shelf_Slot
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.In_Row
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Primary_Shelf_Slot)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.In_Row)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Primary_Jack_USOC
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.In_Block
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Jack_USOC_GUID)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.In_Block)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Backup_Shelf_Slot
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.In_Pin
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Backup_Shelf_Slot)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.In_Pin)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Backup_Jack_USOC
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Out_Binding_Post
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Backup_Jack_USOC)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Out_Binding_Post)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Appearance_2
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Out_Frame
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Appearance_2)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.OutFrameGUID)
 
                     sourceData.RelatedLookupTableName = "TerminalFrame"
-                    sourceData.RelatedDisplayField = Common.Schema.TerminalFrame.Fields.Terminal_Frame_ID.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.TerminalFrame.Fields.Frame_Name.ToString
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Appearance_3
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Out_Row
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Appearance_3)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Out_Row)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Appearance_4
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Out_Block
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Appearance_4)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Out_Block)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Appearance_5
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Out_Pin
                     sourceData.TableName = Sch.ConnectPath.ViewName
-                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Appearance_5)
+                    sourceData.FieldName = Sch.ConnectPath.Fn(Common.Schema.View.ConnectivityPathList.Fields.Out_Pin)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Local_ID
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Floor
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Local_Id_For_Trunks)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Floor)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Imbed_ID
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Room
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Imbed_Id_For_Trunks)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Room)
 
-                Case CustomReport.DataFields.Connectivity.SpecialValues.Trk_Grp_Number
+                Case Dropdown.SpecialValueDropdownManager.SpecialConnectivityFields.Jack
                     sourceData.TableName = Sch.ConnectMain.TableName
-                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Trunk_Group_For_Trunks)
+                    sourceData.FieldName = Sch.ConnectMain.Fn(Common.Schema.View.Connectivity.Fields.Jack)
 
                 Case Else
                     ThrowSpecialValueNotDefined("Connectivity", cellValue)

@@ -4,7 +4,6 @@ Imports Unique.Utilities
 Imports Unique.Utilities.Search
 Imports Unique.CoreBase.Binding
 Imports Unique.CoreBase.Binding.ADONet
-Imports Unique.CAIRS.DAO
 Imports Unique.CAIRS.Common
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Display
@@ -202,7 +201,7 @@ Namespace Global.Unique.CAIRS.DAO
       Dim rCallRecord As View.CallRecordList = m_actionClass.DisplayListForBillReport.SchemaRef
       Dim dtCallRecords As DataTable = ds.Tables(0)
 
-      Dim accountType As BillingAccount.Account_Type
+      Dim accountType As Schema.BillingAccount.Account_Type
       If p_modelState.HashTable.Contains(Utilities.BravovoArg.AccountType) Then
         accountType = CByte(p_modelState.HashTable(Utilities.BravovoArg.AccountType))
       End If
@@ -221,8 +220,8 @@ Namespace Global.Unique.CAIRS.DAO
       Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
     End Sub
 
-    Private Sub UpdateCaptionsForBilledHistoryDetails(dtCalls As DataTable, accountType As BillingAccount.Account_Type)
-      If accountType = BillingAccount.Account_Type.ReimbursableAccountType Then
+    Private Sub UpdateCaptionsForBilledHistoryDetails(dtCalls As DataTable, accountType As Schema.BillingAccount.Account_Type)
+      If accountType = Schema.BillingAccount.Account_Type.ReimbursableAccountType Then
         SetColumnCaptionIfColumnExists(dtCalls, Schema.View.CallRecordList.Fields.ChargeAmount.ToString, "Reimbursable Charge")
       Else
         SetColumnCaptionIfColumnExists(dtCalls, Schema.View.CallRecordList.Fields.ChargeAmount.ToString, "Charge")

@@ -156,7 +156,7 @@ Namespace Global.Unique.CAIRS.DAO
             srchGrp = GetSearchGroup(siteGuid, switchGuid, groupGuid)
 
             'ONLY UnReserved numbers.
-            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryNumberSTD.ToString, "=", "Unassigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
+            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number.ToString, "=", "Unassigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
 
             ' An empty GUID adds no record filter.
             If recordGuid <> Guid.Empty Then
@@ -164,7 +164,7 @@ Namespace Global.Unique.CAIRS.DAO
             End If
 
             ' Free numbers are listed in ascending digit order.
-            Dim ds As DataSet = DoList_WithSearch(modState, srchGrp, "DirectoryNumberLookup.List.ListUnreserved", " ORDER BY " & Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.DirectoryNumberDigits.ToString)
+            Dim ds As DataSet = DoList_WithSearch(modState, srchGrp, "DirectoryNumberLookup.List.ListUnreserved", " ORDER BY " & Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Directory_Number.ToString)
             ds.Tables(0).TableName = "DirectoryNumberBySwitchAndSite"
 
             modState.HashTable.Add("DataSet", ds)
@@ -200,7 +200,7 @@ Namespace Global.Unique.CAIRS.DAO
             srchGrp = GetSearchGroup(siteGuid, switchGuid, groupGuid)
 
             'ONLY Reserved numbers.
-            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryNumberSTD.ToString, "=", "Assigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
+            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number.ToString, "=", "Assigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
 
             ' The raw hashtable value is passed as the filter value here.
             If modState.HashTable.Contains("GUID") Then
@@ -292,9 +292,9 @@ Namespace Global.Unique.CAIRS.DAO
             cmd.AddRawSQLText(" AND ")
             cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.NumberPlanGroupGUID.ToString, "=", groupGuid, DbType.Guid)
+            cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.NumberPlanGUID.ToString, "=", groupGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.DirectoryNumberSTD.ToString, "=", "Unassigned", DbType.String)
+            cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Directory_Number.ToString, "=", "Unassigned", DbType.String)
             cmd.AddRawSQLText(" AND ")
             ' Rows with Status 2 are left out even when they are Unassigned.
             cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Status.ToString, "<>", 2, DbType.Int32)
@@ -335,9 +335,9 @@ Namespace Global.Unique.CAIRS.DAO
             cmd.AddRawSQLText(" AND ")
             cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.NumberPlanGroupGUID.ToString, "=", groupGuid, DbType.Guid)
+            cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.NumberPlanGUID.ToString, "=", groupGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumberSTD.ToString, "=", "Unassigned", DbType.String)
+            cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Directory_Number.ToString, "=", "Unassigned", DbType.String)
             cmd.AddRawSQLText(" AND ")
             cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Status.ToString, "<>", 2, DbType.Int32)
             cmd.AddRawSQLText(" AND (")
@@ -367,7 +367,7 @@ Namespace Global.Unique.CAIRS.DAO
             End If
 
             ' The number plan group filter is always added, even for an empty GUID.
-            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanGroupGUID.ToString, "=", groupGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanGUID.ToString, "=", groupGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
             Return srchGrp
         End Function

@@ -81,7 +81,7 @@ Namespace Global.Unique.CAIRS.DAO
 			If Not p_modelState.HashTable.Contains("SwitchGUID") Then Throw New NullReferenceException("SwitchGUID is a required field")
 
 			'optional -- defaults to 'ALL' if not specified
-			Dim p_RecToSync As Common.Schema.SwitchSyncProject.RecordsToSync = Common.Schema.SwitchSyncProject.RecordsToSync.All
+			Dim p_RecToSync As DTO.Table.SwitchSyncProject.RecordsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.All
 			If p_modelState.HashTable.Contains("SwitchDataSync.RecordsToSync") Then
 				p_RecToSync = p_modelState.HashTable("SwitchDataSync.RecordsToSync")
 			End If

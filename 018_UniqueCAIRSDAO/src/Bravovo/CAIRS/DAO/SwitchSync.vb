@@ -78,7 +78,7 @@ Partial Public Class SwitchSync
             ' number-only path on the CAIRS side.
             l_SearchText = p_modelState.HashTable.Item("SearchText")
             Dim lData_SwitchReports_EWSD_SetDevice As New SwitchReports_EWSD_SetDevice()
-            Dim lWhatYouSeeData_Switch As New Switch
+            Dim lWhatYouSeeData_Switch As New Common.Schema.Switch
 
             Dim lData_Switch As DataTable = GetSwitch_GUID(m_SwitchGUID)
             Dim l_Switch_Type As Byte
@@ -86,7 +86,7 @@ Partial Public Class SwitchSync
             ' are deleted.
             If lData_Switch.Rows.Count > 0 Then
                 Dim drSwitch As DataRow = lData_Switch.Rows(0)
-                l_Switch_Type = CType(drSwitch.Item(lWhatYouSeeData_Switch.Fn(Switch.Fields.Type, False)), Byte)
+                l_Switch_Type = CType(drSwitch.Item(lWhatYouSeeData_Switch.Fn(Common.Schema.Switch.Fields.Type, False)), Byte)
             Else
                 p_modelState.HashTable.Item("ErrorMsg") = "Switch not found."
                 Throw New UniqueException("Switch not found.")
@@ -216,9 +216,9 @@ Partial Public Class SwitchSync
                     l_FKM = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_FKM))))
                     l_PickupGroup = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_Pickup_Group))))
                     l_Intercom = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_Intercom))))
-                    l_CXGRP = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_CXGRP))))
+                    l_CXGRP = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.CXGRP))))
                     l_RAX = ConvHelper.TryInteger(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_RAX)), 0)
-                    l_Ring_Type = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_Ring_Type))))
+                    l_Ring_Type = Trim(StringManip.ObjectToCStr(lrow_dtSwitchSyncNSetDeviceList_Switch(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Ring_Type))))
 
                     ' With no switch rows at all, every CAIRS row is stored as existing in CAIRS
                     ' only.
@@ -401,9 +401,9 @@ Partial Public Class SwitchSync
                                     l_FKM = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_FKM))))
                                     l_PickupGroup = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_Pickup_Group))))
                                     l_Intercom = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_Intercom))))
-                                    l_CXGRP = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_CXGRP))))
+                                    l_CXGRP = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.CXGRP))))
                                     l_RAX = ConvHelper.TryInteger(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_RAX)), 0)
-                                    l_Ring_Type = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Value_Ring_Type))))
+                                    l_Ring_Type = Trim(StringManip.ObjectToCStr(lrow_Cairs(lView_SwitchSyncNSetDeviceList.Fn(SwitchSyncNSetDeviceList.Fields.Ring_Type))))
                                     ' Each failing check overwrites l_Comment, so only the last
                                     ' difference in this order is reported. For example, a row
                                     ' whose card type and set name both differ is saved with "Set

@@ -66,6 +66,7 @@ namespace Unique.DTO.Table.BilledAssignment
 		Camera = 57,
 		VorNDir = 58,
 		ConnectCharge = 59,
+		Switch = 60,
 		Undefined = 255, // Under condition that it was deleted, but needs a base value
 	}
 }

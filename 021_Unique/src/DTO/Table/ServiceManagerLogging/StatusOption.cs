@@ -15,5 +15,6 @@ namespace Unique.DTO.Table.ServiceManagerLogging
 		Paused								= 7,
 		Not_Running_Closed_Before_Finishing	= 8,
 		Cancelled							= 9,
+		Unknown								= 10,
 	}
 }

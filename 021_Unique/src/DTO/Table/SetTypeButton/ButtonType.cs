@@ -36,5 +36,8 @@ namespace Unique.DTO.Table.SetTypeButton
 		CiscoUnassignedSpeedDialBlf	= 25,
 		CiscoCallParkBlf			= 26,
 		ListButton					= 27,
+		// Named by 018 SwitchSync (a button that carries a directory line; any other button).
+		Line						= 28,
+		Other						= 29,
 	}
 }

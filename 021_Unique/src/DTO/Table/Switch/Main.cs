@@ -69,6 +69,15 @@ namespace Unique.DTO.Table.Switch
 		Sonus_AS5400					= 15,
 		Feature							= 16,
 		GTD5EAX							= 17,
-		Octel							= 18
+		Octel							= 18,
+		// Named by 018 SwitchSync / SwitchSyncDAO; no stored value shown anywhere: the next free values.
+		DMS100							= 19,
+		MarconiBackbone					= 20,
+		S8100							= 21,
+		S8700							= 22,
+		AVAYA_9600_SERIES				= 23,
+		avaya_cm_3Digit					= 24,
+		avaya_cm_4Digit					= 25,
+		caltetix_univerge_sv9100		= 26
 	}
 }

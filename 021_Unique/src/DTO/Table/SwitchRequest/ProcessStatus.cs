@@ -17,6 +17,10 @@ namespace Unique.DTO.Table.SwitchRequest
 		Unattended					= 7,
 		StandBy						= 8,
 		Not_Running_Closed_Before_Finishing = 9,
-        NotExecutedWebRequest = 10
+        NotExecutedWebRequest = 10,
+		// Outcomes of a manual sync action that 018 SwitchSync reports in the model state's StatusCode.
+		SwitchUpdated				= 11,
+		SwitchReSynced				= 12,
+		UpToDate					= 13
     }
 }

@@ -31,6 +31,17 @@ namespace Unique.DTO.Table.SwitchSyncLog
 		// Statuses that only those helpers name.
 		Paused						= 11,
 		ManuallyUpdatedStatus		= 12,
-		ScheduledScriptReadyToBeRun	= 13
+		ScheduledScriptReadyToBeRun	= 13,
+
+		// Names the 018 sync helpers (CESSwitchSyncHelper, SwitchSync) use for the same codes: a log whose
+		// cancellation was asked for is Cancelled until the sync stops it (then CancelledByUser).
+		Cancelled					= Cancellation_Requested,
+		CancelledByUser				= Sync_Cancelled,
+		Saved						= Not_Executed,
+		ReadyForCompare				= Waiting_for_Compare,
+		RequestComplete				= Waiting_for_Compare,
+		Running						= Sync_In_Progress,
+		Processing					= Sync_In_Progress,
+		FailedSync					= Sync_Failed
 	}
 }

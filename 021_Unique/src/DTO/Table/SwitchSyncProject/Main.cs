@@ -29,6 +29,7 @@ namespace Unique.DTO.Table.SwitchSyncProject
 		Switch_Hunt_Group_Members		= 7,
 		Run_Script_Only					= 8,
 		Call_Pick_Up					= 9,
+		TAPRO							= 10,
 	}
 
 	public enum SyncRecordProcessingState : byte
@@ -47,6 +48,27 @@ namespace Unique.DTO.Table.SwitchSyncProject
 		In_Sync					= 0,
 		Out_Of_Sync				= 1,
 		Not_In_CAIRS			= 2,
-		Not_In_Switch			= 3
+		Not_In_Switch			= 3,
+		Unique					= 4,
+		Exception				= 5
+	}
+
+	/// <summary>
+	/// Which of a project's waiting sync rows a Do_PerformSync run takes. AllRecords adds no
+	/// filter; UniqueRecordsOnly and NonUniqueRecordsOnly split the rows on SyncState = Unique;
+	/// Out_of_Sync_Records takes the mismatched rows. The other names are the callers' words
+	/// for the same choices.
+	/// </summary>
+	public enum RecordsToSync
+	{
+		AllRecords				= 0,
+		UniqueRecordsOnly		= 1,
+		NonUniqueRecordsOnly	= 2,
+		Out_of_Sync_Records		= 3,
+		All						= AllRecords,
+		OutOfSync_And_NotInSwitch_And_NotInCAIRS = AllRecords,
+		AllOutOfSync			= Out_of_Sync_Records,
+		MismatchedOnly			= Out_of_Sync_Records,
+		UnSynced				= Out_of_Sync_Records
 	}
 }

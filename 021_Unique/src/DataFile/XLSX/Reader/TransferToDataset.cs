@@ -60,6 +60,40 @@ namespace Unique.DataFile.XLSX.Reader
             }
         }
 
+        private List<string> m_headings;
+
+        /// <summary>
+        /// Reads from an open reader: the heading from its current row (moving to the first row
+        /// when none is read yet) on the first call, then up to rowCount rows (all when null or not
+        /// positive) after it. Later calls on this instance keep that heading and go on with the
+        /// following rows, so a sheet can be read in blocks until reader.EOF.
+        /// </summary>
+        public DataSet DoTransfer(XLSXReader reader, int? rowCount)
+        {
+            DataTable table = new DataTable("Sheet");
+            if (m_headings == null)
+            {
+                if (reader.CurrentRowNumber == 0 && !reader.NextRow())
+                {
+                    m_headings = new List<string>();
+                }
+                else
+                {
+                    m_headings = new List<string>(reader.CurrentValues);
+                }
+            }
+            AddColumns(table, m_headings);
+            int read = 0;
+            while ((!rowCount.HasValue || rowCount.Value <= 0 || read < rowCount.Value) && reader.NextRow())
+            {
+                AddRow(table, reader.CurrentValues);
+                read++;
+            }
+            DataSet result = new DataSet();
+            result.Tables.Add(table);
+            return result;
+        }
+
         private void AddColumns(DataTable table, List<string> headings)
         {
             for (int i = 0; i < headings.Count; i++)

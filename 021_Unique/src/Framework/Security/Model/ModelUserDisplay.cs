@@ -28,6 +28,15 @@ namespace Unique.Framework.Security.Model
         {
         }
 
+        /// <summary>One display entry per user reference, in the order given.</summary>
+        public static System.Collections.Generic.List<ModelUserDisplay> CopyList(System.Collections.Generic.IEnumerable<Unique.DTO.IDTOUserReference> references)
+        {
+            var list = new System.Collections.Generic.List<ModelUserDisplay>();
+            foreach (var r in references)
+                list.Add(new ModelUserDisplay(r.GUID, r.UserName, r.FirstName, r.LastName));
+            return list;
+        }
+
         public Guid GUID { get; set; }
         public string UserName { get; set; }
         public string FirstName { get; set; }

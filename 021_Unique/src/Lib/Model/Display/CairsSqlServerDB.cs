@@ -81,17 +81,19 @@ namespace Unique.Lib.Model.Display
                 Save();
             }
 
-            /// <summary>Writes the record over its row by primary key: the columns set since it was read, or all of them.</summary>
-            public void Update()
+            /// <summary>Writes the record over its row by primary key: the columns set since it was read, or all of them. Returns the number of rows written.</summary>
+            public int Update()
             {
+                int rows;
                 using (var db = new CairsSqlServerDB())
                 {
                     if (_loaded)
-                        db.Update(this, _modifiedColumns);
+                        rows = db.Update(this, _modifiedColumns);
                     else
-                        db.Update(this);
+                        rows = db.Update(this);
                 }
                 MarkLoaded();
+                return rows;
             }
 
             /// <summary>Deletes the record's row by primary key.</summary>

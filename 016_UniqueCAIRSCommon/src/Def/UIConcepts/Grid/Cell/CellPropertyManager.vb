@@ -188,7 +188,7 @@ Namespace Def.UIConcepts.Grid.Cell
         ''' <summary>
         ''' Checks only the Guid map and does not create a missing row.
         ''' </summary>
-        Default Public ReadOnly Property CellExists(rowGuid As System.Guid, colGuid As System.Guid) As Boolean
+        Default Public Overloads ReadOnly Property CellExists(rowGuid As System.Guid, colGuid As System.Guid) As Boolean
             Get
                 Dim dict As Dictionary(Of System.Guid, ItemType) = Nothing
                 If Not m_dictByGUID.TryGetValue(rowGuid, dict) Then Return False
@@ -204,7 +204,7 @@ Namespace Def.UIConcepts.Grid.Cell
         ''' <param name="colGuid"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property CellValue(rowGUID As System.Guid, colGuid As System.Guid) As ItemType
+        Public Overloads ReadOnly Property CellValue(rowGUID As System.Guid, colGuid As System.Guid) As ItemType
             Get
                 ' Throws KeyNotFoundException when either Guid is missing.
                 Dim dict As Dictionary(Of System.Guid, ItemType) = m_dictByGUID(rowGUID)

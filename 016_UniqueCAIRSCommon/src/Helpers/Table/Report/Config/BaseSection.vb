@@ -304,7 +304,7 @@ Namespace Helpers.Table.Report.Config
                 End Set
             End Property
 
-            Public Property TextAndDataOutputOption() As Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption
+            Public Property TextAndDataOutputOption() As Unique.DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption Implements ISectionFieldValueClass.TextAndDataOutputOption
                 Get
                     ' A null column reads as Text_Space_Data. The setter always stores a Byte, so
                     ' writing that value back replaces DBNull with its number.

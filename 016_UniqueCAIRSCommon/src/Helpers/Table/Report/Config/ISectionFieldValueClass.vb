@@ -21,6 +21,7 @@ Public Interface ISectionFieldValueClass
     ''' </summary>
     Property ElementDataField() As Nullable(Of DTO.Table.BaseBillingReportConfigurationSection.ElementDataField)
     Property Text() As String
+    Property TextAndDataOutputOption() As DTO.Table.BaseReportConfigurationSection.TextAndDataOutputOption
     Property FontName() As String
     Property FontSize() As Nullable(Of Single)
     Property FontStyle() As FontStyle

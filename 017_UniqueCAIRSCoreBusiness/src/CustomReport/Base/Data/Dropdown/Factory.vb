@@ -28,7 +28,7 @@ Friend Class Factory
     ' Only the work order system has a manager, so any other system ID throws until a case is
     ' added here.
     Select Case templateMainHelper.Values.SystemID
-      Case CustomReportTemplateMain.SystemID.WorkOrder
+      Case CustomReportTemplateMain.SystemID.Orders_And_Troubles
         Return New CustomReport.Instance.WorkOrder.Dropdown.DropdownManager(p_data)
       Case Else
         Throw New ApplicationException("System not defined for custom report template dropdown manager.  System ID = " _

@@ -23,14 +23,14 @@ Friend Class DropdownManager
         Dim manager As New SpecialValueDropdownManager
         ' With no selected cell the category stays unset, and the special-value list holds only
         ' the base rows.
-        If Data.SelectedCellData IsNot Nothing Then manager.DataCategory = Data.SelectedCellData.Data.DataCategory
+        If Data.SelectedCellData IsNot Nothing Then manager.DataCategory = Data.SelectedCellData.CellValueInTable.DataCategory
         Return manager.BuildCustomDropdown()
     End Function
 
     Friend Overrides Function RelatedFieldDropdown() As DataTable
         Dim manager As New RelatedFieldDropdownManager
         ' With no selected cell the related table is left unset on the manager.
-        If Data.SelectedCellData IsNot Nothing Then manager.RelatedTableData = Data.SelectedCellData.Data.RelatedTableData
+        If Data.SelectedCellData IsNot Nothing Then manager.RelatedTableData = Data.SelectedCellData.CellValueInTable.RelatedTableData
         Return manager.BuildCustomDropdown()
     End Function
 

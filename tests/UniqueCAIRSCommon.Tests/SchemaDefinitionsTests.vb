@@ -1,0 +1,54 @@
+Imports System.Collections.Generic
+Imports System.Text.RegularExpressions
+Imports Unique.CAIRS.Common.Schema
+Imports Unique.Utilities
+
+Public Class SchemaDefinitionsTests
+
+    Private Shared Function Definitions() As IEnumerable(Of Type)
+        Return Utility.TableCreationManagement.ReturnAllDBDataDefinitionClassTypes().Where(Function(t) Not t.IsAbstract)
+    End Function
+
+    ''' <summary>
+    ''' The database creator reads the fields of every table and view class, and the program reads
+    ''' them again later: views rename the fields they take from a table (DBFieldCollection.Add sets
+    ''' NameInView), which must not break a later reader.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryTableAndViewBuildsItsFieldsTwice()
+        Dim failures As New List(Of String)
+        For pass As Integer = 1 To 2
+            For Each t As Type In Definitions()
+                Try
+                    If CType(Activator.CreateInstance(t), IClsDataDefinition).DataFields Is Nothing Then failures.Add(t.FullName & ": no fields")
+                Catch ex As Exception
+                    failures.Add(pass & " " & t.FullName & ": " & ex.GetBaseException().Message)
+                End Try
+            Next
+        Next
+        Assert.Empty(failures)
+    End Sub
+
+    ''' <summary>
+    ''' A join written right after FROM names its first table; the joins after it don't.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryViewNamesATableAfterFrom()
+        Dim failures As New List(Of String)
+        For Each t As Type In Definitions().Where(Function(d) GetType(IClsDatabaseView).IsAssignableFrom(d))
+            Dim sql As String = CType(Activator.CreateInstance(t), IClsDatabaseView).CreateViewSelectQueryText(DBField.EnumDBType.SQLServer)
+            If Regex.IsMatch(sql, "\bFROM\s+(INNER|LEFT OUTER|RIGHT OUTER|FULL OUTER) JOIN", RegexOptions.IgnoreCase) Then failures.Add(t.FullName)
+        Next
+        Assert.Empty(failures)
+    End Sub
+
+    <Fact>
+    Public Sub TheSubscriberRouteOfTheAccountsJoinsEachTableOnce()
+        Dim sql As String = New View.AccountByTCOAndSubscriber().CreateViewSelectQueryText(DBField.EnumDBType.SQLServer)
+        Assert.EndsWith(" FROM SubscriberMain INNER JOIN BillingAccountSubscriberAssoc ON SubscriberMain.GUID=BillingAccountSubscriberAssoc.SubscriberGUID" &
+                        " INNER JOIN BillingAccount ON BillingAccountSubscriberAssoc.BillingAccountGUID=BillingAccount.GUID INNER JOIN Site ON SubscriberMain.SiteGUID=Site.GUID" &
+                        " LEFT OUTER JOIN OrgData ON SubscriberMain.OrganizationGUID=OrgData.GUID LEFT OUTER JOIN OrgTCOAssoc ON OrgData.GUID=OrgTCOAssoc.OrgGUID", sql)
+        Assert.Contains("(0) AS Precedence", sql)
+    End Sub
+
+End Class
