@@ -13,9 +13,9 @@ Imports Unique.Framework.Billing.Dynamic.ViewModel
 Public Class BillingRunCreationHelper
 	Implements IBillingRunCreationHelper
 
-	Public Property CallBack As FrmGenericEditMain.Callback Implements IBillingRunCreationHelper.CallBack
-	Public Property DisplayOptionForForm As Long Implements IBillingRunCreationHelper.DisplayOptionForForm
-	Public Property DeleteFunction As FrmGenericEditDetails.DeleteRecordDelegate Implements IBillingRunCreationHelper.DeleteFunction
+	Public Property CallBack As FrmGenericEditMain.Callback
+	Public Property DisplayOptionForForm As Long
+	Public Property DeleteFunction As FrmGenericEditDetails.DeleteRecordDelegate
 	Public Property BillingRunType As DTO.Table.BillingPeriodRun.BillingRunType
 	Public Property VendorInvoiceGUID As Guid?
 	Public Property InvoiceDate As Date?
@@ -123,7 +123,7 @@ Public Class BillingRunCreationHelper
 
 	End Sub
 
-	Public Sub CreateBillingRun(ByVal viewModel As Framework.Billing.Dynamic.ViewModel.CreateBillingRunViewModel)
+	Public Sub CreateBillingRun(ByVal viewModel As Framework.Billing.Dynamic.ViewModel.CreateBillingRunViewModel) Implements IBillingRunCreationHelper.CreateBillingRun
 		viewModel.Validate()
 		Dim dtoSingle As DTO.Table.BillingPeriodRun.DTOBasic = viewModel.CreateNewDTO()
 

@@ -44,7 +44,7 @@ Public Class CiscoSpeedDialControl
     Public Event FocusChanged(ByVal sender As Object, ByVal e As Framework.MetaAssoc.Client.FocusChangedEventArgs) Implements Framework.MetaAssoc.Client.IMetaEditControl.FocusChanged
     Public Event ApplyRelatedValue(ByVal sender As Object, ByVal e As Framework.MetaAssoc.Client.ApplyValueEventArgs) Implements Framework.MetaAssoc.Client.IMetaEditControl.ApplyRelatedValue
     Public Event InitNewRecord(ByVal sender As Object, ByVal e As Framework.MetaAssoc.Client.InitNewRecordEventArgs) Implements Framework.MetaAssoc.Client.IMetaEditControl.InitNewRecord
-    Public Event AfterDataLoaded(ByVal sender As Object, ByVal e As Framework.MetaAssoc.Client.AfterDataLoadEventArgs) Implements Framework.MetaAssoc.Client.IMetaEditControl.AfterDataLoaded
+    Public Event AfterDataLoaded(ByVal sender As Object, ByVal e As Unique.Utilities.ModelEventArgs) Implements Framework.MetaAssoc.Client.IMetaEditControl.AfterDataLoaded
     Public Sub AfterInitialize() Implements Framework.MetaAssoc.Client.IMetaEditControl.AfterInitialize
     End Sub
 

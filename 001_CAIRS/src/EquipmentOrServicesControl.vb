@@ -454,7 +454,7 @@ Public Class EquipmentOrServicesControl
                 ' do nothing
             Else
                 '   set delete date to today
-                Dim uDeleteColKey = New Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem().Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.DeleteDate, False)
+                Dim uDeleteColKey = New Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem().Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date, False)
                 ' Only the active row gets the delete date, written as today's date in the current
                 ' short date format, and the row stays in the grid.
                 grdEquipmentAndServices.ActiveRow.Cells(uDeleteColKey).Value = Now.ToShortDateString

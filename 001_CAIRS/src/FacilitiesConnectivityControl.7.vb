@@ -562,7 +562,7 @@ Partial Public Class FacilitiesConnectivityControl
     ''' Hidden from the property grid and not written into designer code.
     ''' </summary>
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
-    Public ReadOnly Property InitModelState() As ModelState Implements IWaitConfig.InitModelState
+    Public ReadOnly Property InitModelState() As ModelState
         Get
             Return m_modState
         End Get

@@ -91,7 +91,7 @@ Partial Public Class FacilitiesConnectivityControl
     ''' <remarks>Control/Form reacting to the port change will need to monitor this event
     ''' and respond asynchronously by cancelling the load operation, doing any
     ''' save operations, and then notifying the uc that the port change is approved.</remarks>
-    Public Event BeforePortChanged As BeforePortChangedEventHandler
+    Friend Event BeforePortChanged As BeforePortChangedEventHandler
 
     Friend DtAssnListData As DataTable
     Dim m_exceptionManager As ExceptionPresenter

@@ -1245,7 +1245,7 @@ Public Class FrmBillingAccountMain
         Dim overdueBalanceComplete As DataTable
 
         ' A dataset with no rows leaves the status bar unchanged.
-        If Not IsDatasetWithRows(dsAccount) Then Exit Sub
+        If Not Unique.Utilities.ADOMod.IsDatasetWithRows(dsAccount) Then Exit Sub
 
         'get creation date
         Dim cleanDateString As String = GetCreationDate()

@@ -397,7 +397,7 @@ Partial Public Class FrmGenericEditDetails
                 ' A missing DataSet or one with no tables counts as not found.
                 If edSet IsNot Nothing AndAlso edSet.Tables.Count > 0 Then
                     Dim dt As DataTable = edSet.Tables(0)
-                    Dim address As New Address
+                    Dim address As New Unique.CAIRS.Common.Schema.Address
                     ' A primary table without a GUID column, or the Address table, counts as
                     ' loaded even with no rows.
                     If Not dt.Columns.Contains("GUID") OrElse dt.TableName = address.TableName Then
@@ -1134,7 +1134,7 @@ Partial Public Class FrmGenericEditDetails
 
                         ' The default button is No, and the answer can be remembered through the
                         ' user setting.
-                        Dim newAnswer As DialogResult = FrmRememberDialog.ShowForm(Me, StateItems.UserSetting.rememberHolderForUnlockPromt, msg, dialogTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+                        Dim newAnswer As DialogResult = FrmRememberDialog.ShowForm(Me, StateItems.UserSetting.Show_Locked_Record_Message, msg, dialogTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                         answer = newAnswer
                     End If
                     'if we got a remembered answer "no"
@@ -1265,6 +1265,28 @@ Partial Public Class FrmGenericEditDetails
 
     Protected m_OldAssignmentGuid As Guid = Guid.Empty
 
+    Protected Sub LoadInitialNonSwitchRelatedValuesForTdmToVoip(ByVal tdmToVoipDetails As TdmToVoipBase)
+        'load assignment data
+        If tdmToVoipDetails.UpdateAssignmentRecord Then
+            'record existing assignment guid - this is a flag that have assignment was updated
+            'done here to make sure on load and not in the AfterLoad
+            If tdmToVoipDetails.UpdateExistingSet Then
+                m_OldAssignmentGuid = GuidHelper.ObjectToGuid(ModelState.HashTable("AssignmentGUID"))
+            End If
+
+            'reset guid to the appropriate guid
+            ModelState.HashTable("AssignmentGUID") = tdmToVoipDetails.TdmData.Assignment.GUID
+        End If
+
+        'manually load tdm data into voip form
+        If tdmToVoipDetails.CopyAccountingInfo AndAlso tdmToVoipDetails.VoipNumberDiffThanTdm Then
+            '**AccntData**
+            'determine if accnt data to load
+            SaveTdmToVoipAccounting = True
+            SetAccountingAndEquipmentInformationMessagesForTdmToVoip()
+        End If
+
+    End Sub
 
     ''' <summary>
     ''' Overridden by inherited forms which handle copying AccountInfo from Tdm Data
@@ -1290,7 +1312,29 @@ Partial Public Class FrmGenericEditDetails
     ''' </summary>
     Friend Property m_LoadEquipmentAndServicesData As Boolean = True
 
+    Protected Sub LoadLinkedAssociationSetOnNewVoIPBuild(ByVal switchGuid As Guid, assocAction As String)
+        Dim AddGenericAssociationModelState As New ModelState(assocAction)
+        AddGenericAssociationModelState.HashTable("GUID") = switchGuid
+        ' This is a synchronous transfer without an owner form. The result is read back from the
+        ' same model state.
+        WinController.TransferControl(AddGenericAssociationModelState)
+        ' Without a DTOList nothing is mapped. A list of any other type makes the CType throw.
+        If AddGenericAssociationModelState.HashTable("DTOList") IsNot Nothing Then
+            'dto classes
+            Dim assocCol = CType(AddGenericAssociationModelState.HashTable("DTOList"), List(Of Unique.[Lib].Model.Display.TDMToVoipAssociationItem))
 
+            HandleAutoPopNewVoipSetFromAssocationSet(New AssociationSet() With {.AssociationItems = assocCol, .SpreadsheetLookupItems = Nothing}, switchGuid)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Overridden by inherited forms to map an association set onto a new VoIP set.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Friend Overridable Sub HandleAutoPopNewVoipSetFromAssocationSet(ByVal assocProj As AssociationSet, ByVal switchGuid As Guid)
+
+    End Sub
 #End Region
 
 #Region "Event Args"

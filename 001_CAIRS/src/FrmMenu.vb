@@ -1006,7 +1006,7 @@ Partial Public Class FrmMenu
             shutdown = Windows.Forms.DialogResult.Yes
         Else
             shutdown = FrmRememberDialog.ShowForm(Me,
-                                                  Common.StateItems.UserSetting.HideCloseCairsNotification,
+                                                  Common.StateItems.UserSetting.Show_Shutdown_Dialog,
                                                   "You have requested to close your cairs.net session.  Are you sure you want to exit?  Click Yes to continue or No to cancel the close process.",
                                                   "Close notification",
                                                   MessageBoxButtons.YesNo, MessageBoxIcon.Question,

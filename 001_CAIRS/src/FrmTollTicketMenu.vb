@@ -132,10 +132,10 @@ Public Class FrmTollTicketMenu
 	Protected Overrides Sub DeleteSelectedRecord_ByRow(rowToDelete As UltraGridRow)
 		'get the key value
 		Dim paramValue As Guid = GuidHelper.ObjectToGuid(rowToDelete.Cells(0).Value)
-		Dim status As CairsCommonSchema.TollTicketMain.Status = CType(rowToDelete.Cells(7).Value, CairsCommonSchema.TollTicketMain.Status)
+		Dim status As Unique.DTO.Table.TollTicketMain.Status = CType(rowToDelete.Cells(7).Value, Unique.DTO.Table.TollTicketMain.Status)
 
 		'check the status
-		If status = CairsCommonSchema.TollTicketMain.Status.Completed Then
+		If status = Unique.DTO.Table.TollTicketMain.Status.Complete Then
 			' Only Completed tickets get this two-step confirmation. Every other status goes
 			' through the base delete.
 			Dim dlgResult As DialogResult = DisplayMessage.Show("Are you sure you want to delete a COMPLETED Toll Ticket?", "Delete Completed Toll Ticket", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
@@ -352,7 +352,7 @@ Public Class FrmTollTicketMenu
 	Private Sub AddActiveSearch(customSearch As List(Of Unique.Utilities.UniqueModelStateItem))
 		Dim grpSearch As New Group(Search.SearchOperator.And)
 		Dim fieldName = CairsCommonSchema.TollTicketMain.Fields.status.ToString()
-		Dim valueToCompare = CInt(CairsCommonSchema.TollTicketMain.Status.Active)
+		Dim valueToCompare = CInt(Unique.DTO.Table.TollTicketMain.Status.Active)
 		' Status is compared as Int16 against the numeric value of Active.
 		Dim itmStatusActive As New Item(fieldName, "=", valueToCompare, System.Data.DbType.Int16)
 

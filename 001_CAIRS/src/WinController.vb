@@ -96,4 +96,27 @@ Public Class WinController
         Return False
     End Function
 
+    ''' <summary>
+    ''' Tells the user that the record just loaded is open under another user's account (the
+    ''' server's record lock sets RecordLocking_IsLockedByAnotherUser, with the locking user and how
+    ''' long the record has been open); does nothing for a record this user could lock.
+    ''' </summary>
+    Public Shared Sub ShowUserLockMessageIfNeeded(ByVal p_modelState As ModelState)
+        If p_modelState Is Nothing OrElse Not p_modelState.HashTable.ContainsKey("RecordLocking_IsLockedByAnotherUser") Then Exit Sub
+        If Not CBool(p_modelState.HashTable("RecordLocking_IsLockedByAnotherUser")) Then Exit Sub
+        Dim lockedBy As String = StringManip.ObjectToString(p_modelState.HashTable("RecordLocking_LockingUserInfo"))
+        Dim openFor As String = StringManip.ObjectToString(p_modelState.HashTable("RecordLocking_LockDuration"))
+        Dim msg As String = "This record is currently open by " & If(lockedBy = String.Empty, "another user", lockedBy)
+        If openFor <> String.Empty Then msg &= " (open for " & openFor & ")"
+        msg &= "."
+        DisplayMessage.ShowMessage(msg, MsgBoxStyle.Information, "Record In Use")
+    End Sub
+
+    ''' <summary>Releases the current user's lock on a record (Maintenance.UnlockRecord); False when the request failed.</summary>
+    Public Shared Function UnlockRecord(ByVal recordGuid As Guid, Optional ByVal parentForm As Form = Nothing, Optional ByVal showErrors As Boolean = True) As Boolean
+        Dim unlockModel As New ModelState("Maintenance.UnlockRecord")
+        unlockModel.HashTable("GUID") = recordGuid
+        Return TransferControl(unlockModel, parentForm, showErrors)
+    End Function
+
 End Class

@@ -289,9 +289,9 @@ Class SyncProjectSearchGroups
             Select Case m_processingState
                 Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete
                     searchGroup = GetInSyncRecordsGroup()
-                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Ready
+                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Waiting_Evaluation
                     searchGroup = GetOutOfSyncRecordsGroup()
-                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Exception_UnknownResultFromGetDeviceData
+                Case DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Error_Preventing_Completion
                     searchGroup = GetUnableToSyncRecordsGroup()
                 Case Else
                     'If you get to here, you're in trouble. If modifying search with new target state
@@ -306,7 +306,7 @@ Class SyncProjectSearchGroups
     Private Function GetInSyncRecordsGroup() As Group
         Dim searchGrp As Group = GetBaseGroup()
 
-        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "=", m_processingState, DbType.Int32))
+        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Processing_State.ToString(), "=", m_processingState, DbType.Int32))
 
         Return searchGrp
     End Function
@@ -314,12 +314,12 @@ Class SyncProjectSearchGroups
     Private Function GetOutOfSyncRecordsGroup() As Group
         Dim searchGrp As Group = GetBaseGroup()
 
-        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
+        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Processing_State.ToString(), "<>",
                                            DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete, DbType.Int32))
-        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
-                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Exception_UnknownResultFromGetDeviceData, DbType.Int32))
+        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Processing_State.ToString(), "<>",
+                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Error_Preventing_Completion, DbType.Int32))
         searchGrp.AddItemToSearch(
-            New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "<>",
+            New Item(Schema.SwitchSyncCommonFields.Record_State.ToString(), "<>",
                      DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
 
         Dim rowExceptionGrp As New Group(SearchOperator.[OR])
@@ -337,12 +337,12 @@ Class SyncProjectSearchGroups
     Private Function GetUnableToSyncRecordsGroup() As Group
         Dim searchGrp As Group = GetBaseGroup()
 
-        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
+        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Processing_State.ToString(), "<>",
                                            DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete, DbType.Int32))
-        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRecordProcessingState.ToString(), "<>",
-                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Ready, DbType.Int32))
+        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Processing_State.ToString(), "<>",
+                                           DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Waiting_Evaluation, DbType.Int32))
         searchGrp.AddItemToSearch(
-            New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "<>",
+            New Item(Schema.SwitchSyncCommonFields.Record_State.ToString(), "<>",
                      DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
 
         searchGrp.AddItemToSearch(
@@ -354,8 +354,8 @@ Class SyncProjectSearchGroups
     Private Function GetNotInSwitchGroup() As Group
         Dim searchGrp As Group = GetBaseGroup()
         searchGrp.AddItemToSearch(
-            New Item(Schema.SwitchSyncCommonFields.SwitchSyncRecordState.ToString(), "=",
-                     DTO.Table.SwitchSyncProject.SwitchSyncRecordState.NotInSwitch, DbType.Int32))
+            New Item(Schema.SwitchSyncCommonFields.Record_State.ToString(), "=",
+                     DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch, DbType.Int32))
 
         Return searchGrp
     End Function

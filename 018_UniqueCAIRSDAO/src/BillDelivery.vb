@@ -161,13 +161,13 @@ Public Class BillDelivery
         fields.Add(DAODataCommand.SelectField.Create(fnStartMonth.ToString(),
                                                               sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.
                                                                                       Schema.BillingCyclePlan.Fields.DateFirstBillDue, False), SQLAggregateFunction.None))
-        Dim endDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.DateLastBillDue, True)
+        Dim endDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.Due_Date, True)
         Dim fnEndMonth As New DAOSqlFunction(New System.Text.StringBuilder)
         fnEndMonth.DateName(DateInterval.Month, endDate)
         fnEndMonth.AddPlusSpacePlus()
         fnEndMonth.DateName(DateInterval.Day, endDate)
         fields.Add(DAODataCommand.SelectField.Create(fnEndMonth.ToString(),
-                                                              sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.DateLastBillDue, False), SQLAggregateFunction.None))
+                                                              sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.Due_Date, False), SQLAggregateFunction.None))
 
         sqlBuilder.AddSelectClauseWithFieldList(fields, False)
         Return fields
@@ -275,7 +275,7 @@ Public Class BillDelivery
         sqlBuilder.AddCommaToSQLText()
         sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateFirstBillDue, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateLastBillDue, True))
+        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.Due_Date, True))
     End Sub
 
     Private Sub BuildListQuery_AddOrderByForSummary(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema,
@@ -284,7 +284,7 @@ Public Class BillDelivery
         ' Sorting uses the raw DateLastBillDue, so the order is by date, not by the formatted
         ' text.
         sortFields.Add(New DAODataCommand.SortItem(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, True)))
-        sortFields.Add(New DAODataCommand.SortItem(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateLastBillDue, True)))
+        sortFields.Add(New DAODataCommand.SortItem(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.Due_Date, True)))
         sqlBuilder.AddOrderByFromSortList(sortFields)
     End Sub
 

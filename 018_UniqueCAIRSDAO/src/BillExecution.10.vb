@@ -86,9 +86,9 @@ Partial Friend Class BillExecution
         Private Sub ExecuteBill_CallRecords(ByVal newBillRecord As BillHistoryRecord)
             ' TryBoolean falls back to False, so a null or unreadable VoiceMessage value skips
             ' call billing entirely.
-            If CBool(ConvHelper.TryBoolean(ExecuteScalarByRecord(BillingAccount.TblName, BillingAccount.Fields.VoiceMessage.ToString(), newBillRecord.BillingAccountGUID, "GUID", False), False)) Then
+            If CBool(ConvHelper.TryBoolean(ExecuteScalarByRecord(Common.Schema.BillingAccount.TblName, Common.Schema.BillingAccount.Fields.VoiceMessage.ToString(), newBillRecord.BillingAccountGUID, "GUID", False), False)) Then
                 If m_processManager IsNot Nothing Then
-                    m_processManager.UpdateMessage("Billing call records.", NotificationLevel.Debug)
+                    m_processManager.UpdateMessage("Billing call records.", NotificationLevel.Diagnostic)
                 End If
 
                 Dim specialCallTypes As New CallTypeSpecialBillingInfo(newBillRecord.BillingAccountGUID)
@@ -215,7 +215,7 @@ Partial Friend Class BillExecution
                     Dim staccountType As Common.Schema.BillingAccount.Account_Type = accTypeLoader.LoadAccountType(newRecord.BillingAccountGUID)
                     Dim loader As New CyclePlanLoader(manager)
                     loader.AccountType = staccountType
-                    Dim plan As BillingCyclePlan = loader.Load(connection)
+                    Dim plan As Common.Schema.BillingCyclePlan = loader.Load(connection)
                     Dim fieldValue As CyclePlan.FieldValueClass = plan.GetBillCyclePlanGUIDFromBillEndDate(newRecord.BillToDate, staccountType)
 
                     ' In balance-only mode the cycle plan GUID is left unchanged, but
@@ -251,9 +251,9 @@ Partial Friend Class BillExecution
 
 
         Private Function GetAccountMissionFunded(ByVal accountGuid As Guid) As Boolean
-            Dim tbl As New BillingAccount
-            Dim missionColumn As String = tbl.Fn(BillingAccount.Fields.missionFunded, False)
-            Dim accountGuidColumn As String = tbl.Fn(BillingAccount.Fields.guid, False)
+            Dim tbl As New Common.Schema.BillingAccount
+            Dim missionColumn As String = tbl.Fn(Common.Schema.BillingAccount.Fields.Mission_Funded, False)
+            Dim accountGuidColumn As String = tbl.Fn(Common.Schema.BillingAccount.Fields.guid, False)
             Dim sr As New Search.Item(accountGuidColumn, "=", accountGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
             Dim tbldata As DataTable = MyBase.DoSelectWithoutDisplay(tbl.TableName, sr, True, Nothing, 0, "*", Nothing, False)
 
@@ -348,10 +348,10 @@ Partial Friend Class BillExecution
 
                 '' check for pending payments or adjustments
                 Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
-                Dim tbl As New BillingAccountFunding
+                Dim tbl As New Common.Schema.BillingAccountFunding
                 Dim srhGroup As New Search.Group(Search.SearchOperator.[And])
-                Dim columnName As String = tbl.Fn(BillingAccountFunding.Fields.endDate, False)
-                Dim accountColumn As String = tbl.Fn(BillingAccountFunding.Fields.BillingAccountGUID, False)
+                Dim columnName As String = tbl.Fn(Common.Schema.BillingAccountFunding.Fields.endDate, False)
+                Dim accountColumn As String = tbl.Fn(Common.Schema.BillingAccountFunding.Fields.BillingAccountGUID, False)
                 Dim tableName As String = tbl.TableName
 
                 ' A funding row whose end date is null counts as pending.
@@ -363,10 +363,10 @@ Partial Friend Class BillExecution
                     '' close while pending payment
                     Return
                 Else
-                    Dim tbl2 As New BillingAccountAdjustment
+                    Dim tbl2 As New Common.Schema.BillingAccountAdjustment
                     srhGroup = New Search.Group(Search.SearchOperator.[And])
-                    columnName = tbl2.Fn(BillingAccountAdjustment.Fields.endDate, False)
-                    accountColumn = tbl2.Fn(BillingAccountAdjustment.Fields.BillingAccountGUID, False)
+                    columnName = tbl2.Fn(Common.Schema.BillingAccountAdjustment.Fields.endDate, False)
+                    accountColumn = tbl2.Fn(Common.Schema.BillingAccountAdjustment.Fields.BillingAccountGUID, False)
                     tableName = tbl2.TableName
 
                     srhGroup.AddItemToSearch(New Search.Item(columnName, " IS ", DBNull.Value, DbType.Guid, "", Search.SimpleSqlFunctionType.None))

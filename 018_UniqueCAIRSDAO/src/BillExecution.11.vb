@@ -25,8 +25,8 @@ Friend Partial Class BillExecution
             If ForBalanceOnly Then Return
             If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Updating billed call summary by " & schCallSummary.FieldDef.GetSummarizedFieldDescription() & ".", ServiceManagerLogging.NotificationLevel.Notice)
 
-            Dim schCallRecord As New CallRecord
-            Dim scHCallTypes As New UCE_CallTypes
+            Dim schCallRecord As New Common.Schema.CallRecord
+            Dim scHCallTypes As New Common.Schema.UCE_CallTypes
 
             Dim db As New DAOHelper(Nothing, Nothing, Nothing)
             Dim sqlBuilder = New DAOHelper.DAOCommandBuilder(db)
@@ -68,26 +68,26 @@ Friend Partial Class BillExecution
             sqlBuilder.AddRawSQLText(schCallSummary.FieldDef.FnTotalMinutes)
             sqlBuilder.AddRawSQLText(")")
             sqlBuilder.AddRawSQLText(" SELECT ")
-            sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.BillingExecutionGUID))
+            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID))
             If schCallSummary.FieldDef.HasDirectoryNumberField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.DirectoryNumber))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.DirectoryNumber))
             End If
             If schCallSummary.FieldDef.HasSiteGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.SiteGUID))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.SiteGUID))
             End If
             If schCallSummary.FieldDef.HasOrgGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.OrgGUID))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.OrgGUID))
             End If
             If schCallSummary.FieldDef.HasTypeOfServiceGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(scHCallTypes.Fn(UCE_CallTypes.Fields.TypeOfServiceGUID))
+                sqlBuilder.AddRawSQLText(scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.TypeOfServiceGUID))
             End If
             If schCallSummary.FieldDef.HasCallTypeField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallType))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType))
             End If
             sqlBuilder.AddCommaToSQLText()
 
@@ -97,10 +97,10 @@ Friend Partial Class BillExecution
             If specialCallTypes.LstMissionFunded.Count = 0 Then
                 If specialCallTypes.LstDoNotBill.Count = 0 Then
                     sqlBuilder.AddRawSQLText("SUM(")
-                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallCost))
+                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
                     sqlBuilder.AddRawSQLText(")")
                 Else
-                    Dim callType As String = schCallRecord.Fn(CallRecord.Fields.CallType)
+                    Dim callType As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType)
 
                     sqlBuilder.AddRawSQLText("SUM(")
                     sqlBuilder.AddRawSQLText("CASE")
@@ -110,7 +110,7 @@ Friend Partial Class BillExecution
                         sqlBuilder.AddRawSQLText(" THEN 0 ")
                     Next
                     sqlBuilder.AddRawSQLText(" ELSE ")
-                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallCost))
+                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
                     sqlBuilder.AddRawSQLText(" END")
                     sqlBuilder.AddRawSQLText(")")
                 End If
@@ -118,8 +118,8 @@ Friend Partial Class BillExecution
                 sqlBuilder.AddCommaToSQLText()
                 sqlBuilder.AddRawSQLText("0")
             Else
-                Dim callType2 As String = schCallRecord.Fn(CallRecord.Fields.CallType)
-                Dim callType3 As String = schCallRecord.Fn(CallRecord.Fields.CallType)
+                Dim callType2 As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType)
+                Dim callType3 As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType)
 
                 sqlBuilder.AddRawSQLText("SUM(")
                 sqlBuilder.AddRawSQLText("CASE")
@@ -134,7 +134,7 @@ Friend Partial Class BillExecution
                     sqlBuilder.AddRawSQLText(" THEN 0 ")
                 Next
                 sqlBuilder.AddRawSQLText(" ELSE ")
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallCost))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
                 sqlBuilder.AddRawSQLText(" END")
                 sqlBuilder.AddRawSQLText(")")
 
@@ -147,7 +147,7 @@ Friend Partial Class BillExecution
                     sqlBuilder.AddRawSQLText(" WHEN ")
                     sqlBuilder.AddSQLExpression(callType2, "=", missionCallType, DbType.String)
                     sqlBuilder.AddRawSQLText(" THEN ")
-                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallCost))
+                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
                 Next
                 For Each dontCallType In specialCallTypes.LstDoNotBill
                     sqlBuilder.AddRawSQLText(" WHEN ")
@@ -167,14 +167,14 @@ Friend Partial Class BillExecution
 
             sqlBuilder.AddCommaToSQLText()
             sqlBuilder.AddRawSQLText("SUM(")
-            sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallDurationMinutes))
+            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallDurationMinutes))
             sqlBuilder.AddRawSQLText(")")
 
             sqlBuilder.AddRawSQLText(" FROM ")
             ' The join is only added when grouping by type of service, since that column comes
             ' from the call types table.
             If schCallSummary.FieldDef.HasTypeOfServiceGUIDField Then
-                sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCallRecord.TableName, schCallRecord.Fn(CallRecord.Fields.CallType, False), scHCallTypes.TableName, scHCallTypes.Fn(UCE_CallTypes.Fields.CallType, False), True, Nothing))
+                sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCallRecord.TableName, schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType, False), scHCallTypes.TableName, scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.CallType, False), True, Nothing))
             Else
                 sqlBuilder.AddRawSQLText(schCallRecord.TableName)
             End If
@@ -182,29 +182,29 @@ Friend Partial Class BillExecution
             sqlBuilder.AddRawSQLText(" WHERE ")
             ' Only calls already stamped with this bill's GUID are summarised, so this must
             ' run after the calls have been assigned.
-            sqlBuilder.AddSQLExpression(schCallRecord.Fn(CallRecord.Fields.BillingExecutionGUID), "=", newBillRecord.Guid, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID), "=", newBillRecord.Guid, DbType.Guid)
 
             sqlBuilder.AddRawSQLText(" GROUP BY ")
-            sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.BillingExecutionGUID))
+            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID))
             If schCallSummary.FieldDef.HasDirectoryNumberField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.DirectoryNumber))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.DirectoryNumber))
             End If
             If schCallSummary.FieldDef.HasSiteGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.SiteGUID))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.SiteGUID))
             End If
             If schCallSummary.FieldDef.HasOrgGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.OrgGUID))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.OrgGUID))
             End If
             If schCallSummary.FieldDef.HasTypeOfServiceGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(scHCallTypes.Fn(UCE_CallTypes.Fields.TypeOfServiceGUID))
+                sqlBuilder.AddRawSQLText(scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.TypeOfServiceGUID))
             End If
             If schCallSummary.FieldDef.HasCallTypeField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(CallRecord.Fields.CallType))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType))
             End If
 
             Using cmd As Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
@@ -232,7 +232,7 @@ Friend Partial Class BillExecution
         Private Function ExecuteBill_CallRecords_UpdateBilledHistoryReference_DoUpdate(newBillRecord As BillHistoryRecord, specialCallTypes As CallTypeSpecialBillingInfo) As Integer
             If ForBalanceOnly Then Return 0
 
-            Dim call_ As New CallRecord
+            Dim call_ As New Common.Schema.CallRecord
 
             Dim db As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
             Dim sqlBuilder = db.CreateCommandBuilder()
@@ -240,7 +240,7 @@ Friend Partial Class BillExecution
             sqlBuilder.AddUpdateClause()
             sqlBuilder.AddRawSQLText(call_.TableName)
             sqlBuilder.AddRawSQLText(" SET ")
-            sqlBuilder.AddSQLExpression(call_.Fn(CallRecord.Fields.BillingExecutionGUID, False), "=", newBillRecord.Guid, DbType.Guid)
+            sqlBuilder.AddSQLExpression(call_.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, False), "=", newBillRecord.Guid, DbType.Guid)
 
             sqlBuilder.AddWhereClause()
             ExecuteBill_CallRecords_AddUnbilledCallsSearch(newBillRecord, call_, sqlBuilder)
@@ -259,7 +259,7 @@ Friend Partial Class BillExecution
         ''' Writes conditions only, with no leading WHERE or AND; the caller must have added
         ''' WHERE, and any later condition is joined with AND.
         ''' </summary>
-        Private Sub ExecuteBill_CallRecords_AddUnbilledCallsSearch(newBillRecord As BillHistoryRecord, schCall As CallRecord, sqlBuilder As ICommandBuilder)
+        Private Sub ExecuteBill_CallRecords_AddUnbilledCallsSearch(newBillRecord As BillHistoryRecord, schCall As Common.Schema.CallRecord, sqlBuilder As ICommandBuilder)
             Dim allowPriorFiscalYearUnbilledCharges As Boolean
             Using setting = New Common.Helpers.DAOCore.Setting.System.LoadValueByName
                 allowPriorFiscalYearUnbilledCharges = setting.GetValueAsBoolean("Bill official calls from prior fiscal years", False)
@@ -269,22 +269,22 @@ Friend Partial Class BillExecution
             ' clause ends in AND, so it must come before the account test.
             If Not allowPriorFiscalYearUnbilledCharges Then
                 If newBillRecord.AccountType = Common.Schema.BillingAccount.Account_Type.OFFICIAL Then
-                    sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallStartDateTime, False), ">=", CType(newBillRecord.FiscalYearRange, IDateRange).StartDate, DbType.DateTime)
+                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallStartDateTime, False), ">=", CType(newBillRecord.FiscalYearRange, IDateRange).StartDate, DbType.DateTime)
                     sqlBuilder.AddRawSQLText(" AND ")
                 End If
             End If
-            sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.BillingAccountGUID, False), "=", newBillRecord.BillingAccountGUID, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingAccountGUID, False), "=", newBillRecord.BillingAccountGUID, DbType.Guid)
 
             sqlBuilder.AddRawSQLText(" AND ")
             ' Extends BillToDate to the last whole second of that day; with BillToDate at
             ' midnight the cutoff is 23:59:59 the same day, and <= takes every call up to it.
             Dim endDateTime As Date = newBillRecord.BillToDate.AddDays(1).AddSeconds(-1)
-            sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallStartDateTime, False), "<=", endDateTime, DbType.DateTime)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallStartDateTime, False), "<=", endDateTime, DbType.DateTime)
 
             sqlBuilder.AddRawSQLText(" AND ")
             ' Only calls with no BillingExecutionGUID match, so a call already on a bill is
             ' never moved to another and a repeated run picks up only new calls.
-            sqlBuilder.AddSQLNullExpression(schCall.Fn(CallRecord.Fields.BillingExecutionGUID, True), " IS ")
+            sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, True), " IS ")
         End Sub
 
         Private Function ExecuteBill_CallRecords_GetTotalCost(newBillRecord As BillHistoryRecord, isAccountFunded As Boolean, isTypeFunded As Boolean, specialCallTypes As CallTypeSpecialBillingInfo) As Decimal
@@ -296,10 +296,10 @@ Friend Partial Class BillExecution
 
             Dim billingAccountGUID As Guid = newBillRecord.BillingAccountGUID
             Dim endDateTime As Date = newBillRecord.BillToDate.AddDays(1).AddSeconds(-1)
-            Dim schCall As New CallRecord
+            Dim schCall As New Common.Schema.CallRecord
 
             Dim selectFields = New List(Of DAODataCommand.ISelectField)
-            selectFields.Add(DAODataCommand.SelectField.CreateMatching(schCall.Fn(CallRecord.Fields.CallCost, False), SQLAggregateFunction.SUMAggregate))
+            selectFields.Add(DAODataCommand.SelectField.CreateMatching(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, False), SQLAggregateFunction.SUMAggregate))
             Dim sqlBuilder = db.CreateCommandBuilder()
             sqlBuilder.AddSelectFromTableWithFieldList(selectFields, schCall.TableName, False)
 
@@ -309,7 +309,7 @@ Friend Partial Class BillExecution
             If ForBalanceOnly Then
                 ExecuteBill_CallRecords_AddUnbilledCallsSearch(newBillRecord, schCall, sqlBuilder)
             Else
-                sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.BillingExecutionGUID, False), "=", newBillRecord.Guid, DbType.Guid)
+                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, False), "=", newBillRecord.Guid, DbType.Guid)
             End If
             AddSpecialCallTypeSearchIfNeeded(sqlBuilder, isAccountFunded, isTypeFunded, specialCallTypes, schCall)
 
@@ -327,7 +327,7 @@ Friend Partial Class BillExecution
             Dim billingAccountGUID As Guid = newBillRecord.BillingAccountGUID
             Dim endDateTime As Date = newBillRecord.BillToDate.AddDays(1).AddSeconds(-1)
 
-            Dim schCall As New CallRecord
+            Dim schCall As New Common.Schema.CallRecord
             Dim schBilledHistory As New BilledHistory
 
             If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Updating call record billed history reference.", ServiceManagerLogging.NotificationLevel.Notice)
@@ -345,7 +345,7 @@ Friend Partial Class BillExecution
                     sqlBuilder.AddRawSQLText(" 0 ")
                 Else
                     sqlBuilder.AddRawSQLText("SUM(")
-                    sqlBuilder.AddRawSQLText(schCall.Fn(CallRecord.Fields.CallCost, False))
+                    sqlBuilder.AddRawSQLText(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, False))
                     sqlBuilder.AddRawSQLText(")")
                 End If
                 sqlBuilder.AddRawSQLText(" FROM ")
@@ -354,14 +354,14 @@ Friend Partial Class BillExecution
                 sqlBuilder.AddRawSQLText("UPDATE ")
                 sqlBuilder.AddRawSQLText(schCall.TableName)
                 sqlBuilder.AddRawSQLText(" SET ")
-                sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.BillingExecutionGUID, False), "=", billingExecutionGUID, DbType.Guid)
+                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, False), "=", billingExecutionGUID, DbType.Guid)
             End If
             sqlBuilder.AddRawSQLText(" WHERE ")
-            sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.BillingAccountGUID, False), "=", billingAccountGUID, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingAccountGUID, False), "=", billingAccountGUID, DbType.Guid)
             sqlBuilder.AddRawSQLText(" AND ")
-            sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallStartDateTime, False), "<", endDateTime, DbType.DateTime)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallStartDateTime, False), "<", endDateTime, DbType.DateTime)
             sqlBuilder.AddRawSQLText(" AND ")
-            sqlBuilder.AddSQLNullExpression(schCall.Fn(CallRecord.Fields.BillingExecutionGUID, True), " IS ")
+            sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, True), " IS ")
             AddSpecialCallTypeSearchIfNeeded(sqlBuilder, isAccountFunded, isTypeFunded, specialCallTypes, schCall)
 
             If ForBalanceOnly Then
@@ -369,7 +369,7 @@ Friend Partial Class BillExecution
                 sqlBuilder.AddRawSQLText(" AND ")
                 ' Calls without a cost are left out of the balance sum; this test is added
                 ' only for the SELECT, after the type filters.
-                sqlBuilder.AddSQLNullExpression(schCall.Fn(CallRecord.Fields.CallCost, True), " IS NOT ")
+                sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, True), " IS NOT ")
                 Dim selectCmd As Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
                 newBillRecord.AddNonMissionFundedCallCharge(ConvHelper.TryDecimal(db.ExecutionManager.ExecuteScalar(selectCmd), 0D))
                 Return 0
@@ -407,12 +407,12 @@ Friend Partial Class BillExecution
 
         End Function
 
-        Private Sub AddSpecialCallTypeSearchIfNeeded_ExcludeUnbilledTypes(sqlBuilder As ICommandBuilder, specialCallTypes As CallTypeSpecialBillingInfo, schCall As CallRecord)
+        Private Sub AddSpecialCallTypeSearchIfNeeded_ExcludeUnbilledTypes(sqlBuilder As ICommandBuilder, specialCallTypes As CallTypeSpecialBillingInfo, schCall As Common.Schema.CallRecord)
             ' Under SQL comparison rules a call whose CallType is NULL fails every <> test, so
             ' while this list is non-empty such calls are excluded too.
             For Each callType In specialCallTypes.LstDoNotBill
                 sqlBuilder.AddAndClause()
-                sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallType, False), " <> ", callType, DbType.String)
+                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallType, False), " <> ", callType, DbType.String)
             Next
         End Sub
 
@@ -422,7 +422,7 @@ Friend Partial Class BillExecution
         ''' account, isTypeFunded True keeps only funded types and False drops them, so the two
         ''' parts split the remaining calls between them.
         ''' </summary>
-        Private Sub AddSpecialCallTypeSearchIfNeeded(sqlBuilder As ICommandBuilder, isAccountFunded As Boolean, isTypeFunded As Boolean, specialCallTypes As CallTypeSpecialBillingInfo, schCall As CallRecord)
+        Private Sub AddSpecialCallTypeSearchIfNeeded(sqlBuilder As ICommandBuilder, isAccountFunded As Boolean, isTypeFunded As Boolean, specialCallTypes As CallTypeSpecialBillingInfo, schCall As Common.Schema.CallRecord)
             AddSpecialCallTypeSearchIfNeeded_ExcludeUnbilledTypes(sqlBuilder, specialCallTypes, schCall)
             If Not isAccountFunded Then Return
             If isTypeFunded Then
@@ -434,20 +434,20 @@ Friend Partial Class BillExecution
                     Dim finishedFirstOne As Boolean = False
                     For Each callType In specialCallTypes.LstMissionFunded
                         If finishedFirstOne Then sqlBuilder.AddOrClause()
-                        sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallType, False), "=", callType, DbType.String)
+                        sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallType, False), "=", callType, DbType.String)
                         finishedFirstOne = True
                     Next
                 Else
                     ' With no funded types listed, the parentheses still need a condition, so
                     ' a CallRecordGUID IS NULL test stands in; the funded part then matches
                     ' only calls whose CallRecordGUID is NULL.
-                    sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallRecordGUID, False), " IS ", DBNull.Value, DbType.Guid)
+                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallRecordGUID, False), " IS ", DBNull.Value, DbType.Guid)
                 End If
                 sqlBuilder.AddRawSQLText(")")
             Else
                 For Each callType In specialCallTypes.LstMissionFunded
                     sqlBuilder.AddAndClause()
-                    sqlBuilder.AddSQLExpression(schCall.Fn(CallRecord.Fields.CallType, False), "<>", callType, DbType.String)
+                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallType, False), "<>", callType, DbType.String)
                 Next
             End If
         End Sub

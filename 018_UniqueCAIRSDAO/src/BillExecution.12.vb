@@ -37,7 +37,7 @@ Partial Class BillExecution
         Private Function ExecuteBill_CallRecords_UpdateBilledHistoryReferenceDetail_BuildCallSummary(ByVal callTableViewName As String, ByVal histGuid As Guid, ByVal isAccountFunded As Boolean, ByVal isTypeFunded As Boolean, ByVal specialCallTypes As CallTypeSpecialBillingInfo) As ICommandBuilder
 
             'Reusable Tables
-            Dim tblCallRecord As New CallRecord
+            Dim tblCallRecord As New Schema.CallRecord
             Dim tblCallRecordList As New CallRecordList
 
             Dim amgr As IDAOManager = DAOFactory.CreateGeneralDAOManager()
@@ -59,7 +59,7 @@ Partial Class BillExecution
                         'Direct Funded
                         .AddRawSQLText("SUM(")
                         If callTableViewName = CallRecord.ObjectDefinition.TableName Then
-                            .AddRawSQLText(tblCallRecord.Fn(CallRecord.Fields.Reimbursable))
+                            .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                         Else
                             .AddRawSQLText(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled))
                         End If
@@ -71,19 +71,19 @@ Partial Class BillExecution
                     .AddRawSQLText(tblCallRecord.TableName)
 
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(tblCallRecord.Fn(CallRecord.Fields.BilledHistoryRecordGUID), "=", histGuid)
+                    .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryRecordGUID), "=", histGuid)
 
                     .AddRawSQLText(" AND ")
                     ' Only rows that carry a reimbursable value are counted.
-                    .AddSQLExpression(tblCallRecord.Fn(CallRecord.Fields.Reimbursable), " IS NOT ", DBNull.Value)
+                    .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable), " IS NOT ", DBNull.Value)
 
-                    callRecordFNDurb = tblCallRecord.Fn(CallRecord.Fields.CallType, True)
+                    callRecordFNDurb = tblCallRecord.Fn(Schema.CallRecord.Fields.CallType, True)
                 Else
                     If isAccountFunded AndAlso isTypeFunded Then
                         'Mission Funded
                         .AddRawSQLText("SUM(")
                         If callTableViewName = CallRecord.ObjectDefinition.TableName Then
-                            .AddRawSQLText(tblCallRecord.Fn(CallRecord.Fields.Reimbursable))
+                            .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                         Else
                             .AddRawSQLText(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled))
                         End If
@@ -115,7 +115,7 @@ Partial Class BillExecution
                     ' has entries.
                     .AddRawSQLText(" AND ")
                     If callTableViewName = CallRecord.ObjectDefinition.TableName Then
-                        .AddSQLExpression(tblCallRecord.Fn(CallRecord.Fields.CallType), " <> ", calltype)
+                        .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), " <> ", calltype)
                     Else
                         .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.CallType), " <> ", calltype)
                     End If
@@ -131,13 +131,13 @@ Partial Class BillExecution
 
         Private Function CallChargeReimbursable(ByVal sqlBuilder As DAOHelper.DAOCommandBuilder, ByVal accountGuid As Guid) As Decimal
 
-            Dim tblBilledHistoryRecord As New UCE_CallTypes
+            Dim tblBilledHistoryRecord As New Schema.UCE_CallTypes
 
             Dim dtblList As DataTable = GetCallTypeReimbursableTable(accountGuid)
 
             If dtblList.Rows.Count > 0 Then
                 Dim calltype As String = ""
-                Dim tblCallRecord As New CallRecord
+                Dim tblCallRecord As New Schema.CallRecord
 
                 ' This appends with AND, so the caller's builder must already end in a WHERE
                 ' clause. The call types are OR'd inside one parenthesis. For example, types A and
@@ -146,12 +146,12 @@ Partial Class BillExecution
                 Dim calltypeaddedonce As Boolean = False
 
                 For Each row As DataRow In dtblList.Rows
-                    calltype = CStr(row(tblBilledHistoryRecord.Fn(UCE_CallTypes.Fields.CallType)))
+                    calltype = CStr(row(tblBilledHistoryRecord.Fn(Schema.UCE_CallTypes.Fields.CallType)))
                     ' OR goes only between terms, never before the first one.
                     If calltypeaddedonce Then
                         sqlBuilder.AddRawSQLText(" OR ")
                     End If
-                    sqlBuilder.AddSQLExpression(tblCallRecord.Fn(CallRecord.Fields.CallType), "=", calltype)
+                    sqlBuilder.AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), "=", calltype)
                     calltypeaddedonce = True
                 Next
                 sqlBuilder.AddRawSQLText(")")
@@ -176,7 +176,7 @@ Partial Class BillExecution
         ''' </summary>
         Public Shared Function GetCallTypeReimbursableTable(ByVal accountGuid As Guid) As DataTable
             Dim tblBilledHistoryRecord As New BillingAccountCallTypeReimbursableAssoc
-            Dim tblCallTypes As New UCE_CallTypes
+            Dim tblCallTypes As New Schema.UCE_CallTypes
             Dim Helper = New DAOHelper(Nothing, Nothing, Nothing)
             Dim b As New DAOHelper.DAOCommandBuilder(Helper)
 
@@ -184,7 +184,7 @@ Partial Class BillExecution
                 .AddRawSQLText("SELECT ")
                 .AddRawSQLText(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.AccountGUID, True))
                 .AddRawSQLText(", ")
-                .AddRawSQLText(tblCallTypes.Fn(UCE_CallTypes.Fields.CallType, True))
+                .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.CallType, True))
                 .AddRawSQLText(" FROM ")
                 .AddRawSQLText(tblBilledHistoryRecord.TableName)
                 .AddRawSQLText(" INNER JOIN ")
@@ -192,7 +192,7 @@ Partial Class BillExecution
                 .AddRawSQLText(" ON ")
                 .AddRawSQLText(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.CallTypeGUID, True))
                 .AddRawSQLText(" = ")
-                .AddRawSQLText(tblCallTypes.Fn(UCE_CallTypes.Fields.CallTypeGUID, True))
+                .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.CallTypeGUID, True))
                 .AddRawSQLText(" WHERE ")
                 .AddSQLExpression(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.AccountGUID), "=", accountGuid)
             End With
@@ -218,7 +218,7 @@ Partial Class BillExecution
             If forMissionFunded AndAlso newBillRecord.IsAccountMissionFunded = False Then Exit Sub
 
             'Reusable Tables
-            Dim tblCallRecord As New CallRecord
+            Dim tblCallRecord As New Schema.CallRecord
             Dim tblDetail As New BilledAssignmentCallChargeDetail
 
             Dim amgr As IDAOManager = DAOFactory.CreateGeneralDAOManager()
@@ -230,7 +230,7 @@ Partial Class BillExecution
                 .AddRawSQLText(" (")
                 .AddRawSQLText(tblDetail.Fn(BilledAssignmentCallChargeDetail.Fields.BilledAssignmentGUID))
                 .AddCommaToSQLText()
-                .AddRawSQLText(tblDetail.Fn(BilledAssignmentCallChargeDetail.Fields.CallHistoryGUID))
+                .AddRawSQLText(tblDetail.Fn(BilledAssignmentCallChargeDetail.Fields.BilledHistoryGUID))
                 .AddCommaToSQLText()
                 .AddRawSQLText(tblDetail.Fn(BilledAssignmentCallChargeDetail.Fields.CostDetailGUID))
                 .AddCommaToSQLText()
@@ -239,9 +239,9 @@ Partial Class BillExecution
 
                 'SELECT
                 .AddSelectClause()
-                .AddRawSQLText(tblCallRecord.Fn(CallRecord.Fields.ChargeSummaryGUID))
+                .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.ChargeSummaryGUID))
                 .AddCommaToSQLText()
-                .AddRawSQLText(tblCallRecord.Fn(CallRecord.Fields.BilledHistoryRecordGUID))
+                .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryRecordGUID))
 
                 ' INSERT...SELECT maps columns by position, so the SELECT order must match the
                 ' column list above. ChargeSummaryGUID fills BilledAssignmentGUID and
@@ -252,10 +252,10 @@ Partial Class BillExecution
                     .AddCommaToSQLText()
                     .AddRawSQLText("0 AS NoCost")
                     .AddCommaToSQLText()
-                    .AddRawSQLText(tblCallRecord.Fn(CallRecord.Fields.Reimbursable))
+                    .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                 Else
                     .AddCommaToSQLText()
-                    .AddRawSQLText(tblCallRecord.Fn(CallRecord.Fields.Reimbursable))
+                    .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                     .AddCommaToSQLText()
                     .AddRawSQLText("0 AS NoCost")
                 End If
@@ -264,7 +264,7 @@ Partial Class BillExecution
                 .AddFromClause()
                 .AddRawSQLText(tblCallRecord.TableName)
                 .AddWhereClause()
-                .AddSQLExpression(tblCallRecord.Fn(CallRecord.Fields.BilledHistoryRecordGUID), "=", newBillRecord.Guid)
+                .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryRecordGUID), "=", newBillRecord.Guid)
 
                 'Look for Special Call Types
                 AddSpecialCallTypeSearchIfNeeded(cb, newBillRecord.IsAccountMissionFunded, forMissionFunded, specialCallTypes, tblCallRecord)
@@ -350,20 +350,20 @@ Partial Class BillExecution
                 m_processManager.UpdateMessage("Looking for subscriber equipment and services.")
             End If
 
-            Dim basaAssoc As New BillingAccountSubscriberAssoc
+            Dim basaAssoc As New Schema.BillingAccountSubscriberAssoc
             Dim tblSub As New SubscriberMain
             Dim cb As New DAOHelper.DAOCommandBuilder(m_daoHelper) : With cb
                 .AddRawSQLText("SELECT ")
-                .AddRawSQLText(basaAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID))
+                .AddRawSQLText(basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID))
                 .AddCommaToSQLText()
                 .AddRawSQLText(tblSub.Fn(SubscriberMain.Fields.ServiceAgreementGUID))
                 .AddCommaToSQLText()
                 .AddRawSQLText(tblSub.Fn(SubscriberMain.Fields.ServiceCodeGUID))
                 .AddRawSQLText(" FROM ")
-                .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(basaAssoc.TableName, basaAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID), _
+                .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(basaAssoc.TableName, basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), _
                     tblSub.TableName, tblSub.Fn(SubscriberMain.Fields.SubscriberGUID)))
                 .AddRawSQLText(" WHERE ")
-                .AddSQLExpression(basaAssoc.Fn(BillingAccountSubscriberAssoc.Fields.AccountGUID), "=", accountGuid)
+                .AddSQLExpression(basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.AccountGUID), "=", accountGuid)
             End With
 
             Dim tblSubs = m_daoHelper.FillDataTable(cb.BuildDbCommand(), basaAssoc.TableName, True)
@@ -376,7 +376,7 @@ Partial Class BillExecution
                 ' Only the first subscriber row is read. Any further subscribers the query returns
                 ' for the account are not billed by this method.
                 Dim row As DataRow = tblSubs.Rows(0)
-                Dim fldSub As String = basaAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID)
+                Dim fldSub As String = basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID)
                 Dim fldServAgr As String = tblSub.Fn(SubscriberMain.Fields.ServiceAgreementGUID)
                 Dim fldServCode As String = tblSub.Fn(SubscriberMain.Fields.ServiceCodeGUID)
                 Dim subGuid As Guid = GuidHelper.ObjectToGuid(row(fldSub))
@@ -412,18 +412,18 @@ Partial Class BillExecution
                 m_processManager.UpdateMessage("Looking for Order equipment and services.")
             End If
 
-            Dim tblOrders As New WorkOrderMain
+            Dim tblOrders As New Schema.WorkOrderMain
             Dim cb As New DAOHelper.DAOCommandBuilder(m_daoHelper) : With cb
                 .AddRawSQLText("SELECT ")
-                .AddRawSQLText(tblOrders.Fn(WorkOrderMain.Fields.OrderGUID))
+                .AddRawSQLText(tblOrders.Fn(Schema.WorkOrderMain.Fields.GUID))
                 .AddCommaToSQLText()
-                .AddRawSQLText(tblOrders.Fn(WorkOrderMain.Fields.ServiceTypeGUID))
+                .AddRawSQLText(tblOrders.Fn(Schema.WorkOrderMain.Fields.ServiceTypeGUID))
                 .AddCommaToSQLText()
-                .AddRawSQLText(tblOrders.Fn(WorkOrderMain.Fields.TroubleGUID))
+                .AddRawSQLText(tblOrders.Fn(Schema.WorkOrderMain.Fields.TroubleGUID))
                 .AddRawSQLText(" FROM ")
                 .AddRawSQLText(tblOrders.TableName)
                 .AddRawSQLText(" WHERE ")
-                .AddSQLExpression(tblOrders.Fn(WorkOrderMain.Fields.AccountGUID), "=", accountGuid)
+                .AddSQLExpression(tblOrders.Fn(Schema.WorkOrderMain.Fields.AccountGUID), "=", accountGuid)
 
             End With
 
@@ -442,9 +442,9 @@ Partial Class BillExecution
 
             If Utilities.ADOMod.IsDataTableWithRows(tblOT) Then
                 ' Columns are resolved once before the loop instead of by name on every row.
-                Dim colOrder As DataColumn = tblOT.Columns(tblOrders.Fn(WorkOrderMain.Fields.OrderGUID))
-                Dim colSvcType As DataColumn = tblOT.Columns(tblOrders.Fn(WorkOrderMain.Fields.ServiceTypeGUID))
-                Dim colTrouble As DataColumn = tblOT.Columns(tblOrders.Fn(WorkOrderMain.Fields.TroubleGUID))
+                Dim colOrder As DataColumn = tblOT.Columns(tblOrders.Fn(Schema.WorkOrderMain.Fields.GUID))
+                Dim colSvcType As DataColumn = tblOT.Columns(tblOrders.Fn(Schema.WorkOrderMain.Fields.ServiceTypeGUID))
+                Dim colTrouble As DataColumn = tblOT.Columns(tblOrders.Fn(Schema.WorkOrderMain.Fields.TroubleGUID))
 
                 For Each otRow As DataRow In tblOT.Rows
 
@@ -515,8 +515,8 @@ Partial Class BillExecution
             m_executionCommands.CmdManageInvalidAccountRange.ValidateAccountData(billedAssnGuid, accountManagementData)
             ' Ranges are taken for the bill's account only, even though the data is loaded by
             ' billed assignment.
-            Dim allRecurringRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, BilledAssignmentAccounts.ChargeType.Recurring)
-            Dim allOneTimeRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, BilledAssignmentAccounts.ChargeType.OneTime)
+            Dim allRecurringRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring)
+            Dim allOneTimeRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, DTO.Table.BilledAssignmentAccounts.ChargeType.OneTime)
 
             ExecuteBill_EquipmentAndServices__BillAssignment_OneTimeAndRecurring(newBillRecord, billedAssnGuid, allRecurringRange, allOneTimeRange)
 

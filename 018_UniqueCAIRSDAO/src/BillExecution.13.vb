@@ -251,14 +251,14 @@ Partial Class BillExecution
             ' Note: This procedure is called on a loop for every single assignment, so its speed matters for the whole bill.
 
             Dim equipmentService As New EquipmentServiceItemAssignedList
-            Dim tosSchema As New TypeOfService
+            Dim tosSchema As New Common.Schema.TypeOfService
             Dim projectedFields = ""
-            Dim searchForTOS = New Utilities.Search.Item(equipmentService.Fn(EquipmentServiceAssignedItem.Fields.GUID, False), "=", BilledAssignmentItemGuid, DbType.Guid)
+            Dim searchForTOS = New Utilities.Search.Item(equipmentService.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.GUID, False), "=", BilledAssignmentItemGuid, DbType.Guid)
 
             Dim chkduration As Stopwatch = Stopwatch.StartNew
             Dim assignment = MyBase.DoSelectWithoutDisplay(equipmentService.ViewName, searchForTOS, True, Nothing, 0, projectedFields, Nothing, False)
             chkduration.Stop()
-            LogUpdateMessage($"Checking if assignment is mission funded ended in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Debug)
+            LogUpdateMessage($"Checking if assignment is mission funded ended in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
 
             If assignment.Rows.Count = 0 Then
                 Return False
@@ -267,7 +267,7 @@ Partial Class BillExecution
             ' Get TOS GUID from charge
             chargeGuid = GuidHelper.ObjectToGuid(assignment.Rows(0)(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID.ToString))
             ' Get TOS GUID from assignment
-            assignmentGuid = GuidHelper.ObjectToGuid(assignment.Rows(0)(EquipmentServiceItemAssignedList.AdditionalFields.AssignmentTypeOfServiceGUID.ToString))
+            assignmentGuid = GuidHelper.ObjectToGuid(assignment.Rows(0)(EquipmentServiceItemAssignedList.AdditionalFields.TypeOfServiceGUID.ToString))
 
 
             ' If TOS in charge is empty, then use the assignment one.
@@ -280,10 +280,10 @@ Partial Class BillExecution
         Private Function IsMissionFunded(typeServiceGUID As Guid) As Boolean
             If typeServiceGUID = Guid.Empty Then Return False
 
-            Dim tosSchema = New TypeOfService()
+            Dim tosSchema = New Common.Schema.TypeOfService()
 
-            Dim schemaReturnValue = tosSchema.Fn(TypeOfService.Fields.MissionFunded, False)
-            Dim searchForTOS = New Utilities.Search.Item(tosSchema.Fn(TypeOfService.Fields.GUID, False), "=", typeServiceGUID, DbType.Guid)
+            Dim schemaReturnValue = tosSchema.Fn(Common.Schema.TypeOfService.Fields.Mission_Funded, False)
+            Dim searchForTOS = New Utilities.Search.Item(tosSchema.Fn(Common.Schema.TypeOfService.Fields.GUID, False), "=", typeServiceGUID, DbType.Guid)
 
 
             Dim dtTOSAssign = MyBase.DoSelectWithoutDisplay(tosSchema.TableName, searchForTOS, True, Nothing, 0, "*", Nothing, False)
@@ -307,7 +307,7 @@ Partial Class BillExecution
             ExecuteBill_BillAssignment_BillChildAssignments(newBillRecord, accountReader, cnxBillItem, billAssnGuid, orgGuid, siteGuid)
 
             childAssignmentDuration.Stop()
-            LogUpdateMessage($"Billed child assignment in {childAssignmentDuration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Debug)
+            LogUpdateMessage($"Billed child assignment in {childAssignmentDuration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
 
         End Sub
         ''' <summary>
@@ -317,18 +317,18 @@ Partial Class BillExecution
         ''' reader, org and site.
         ''' </summary>
         Private Sub ExecuteBill_BillAssignment_BillChildAssignments(ByVal newBillRecord As BillHistoryRecord, ByVal accountReader As BillAccountReader, ByVal cnxBillItem As IConnectionManager, ByVal billAssnGuid As Guid, ByVal orgGuid As Guid, ByVal siteGuid As Guid)
-            Dim billedAssignmentSchema As New BilledAssignment
+            Dim billedAssignmentSchema As New Common.Schema.BilledAssignment
             Dim BAAccounts As New BilledAssignmentAccounts
             Dim newCmd As ICommandBuilder = cnxBillItem.DAO.CreateCommandBuilder
             newCmd.AddSelectClause()
-            newCmd.AddRawSQLText(billedAssignmentSchema.Fn(BilledAssignment.Fields.GUID, True))
+            newCmd.AddRawSQLText(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, True))
             newCmd.AddFromClause()
-            newCmd.AddRawSQLText(ADOMod.SQLLeftOuterJoin(billedAssignmentSchema.TableName, billedAssignmentSchema.Fn(BilledAssignment.Fields.GUID, False), BAAccounts.TableName, BAAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID, False)))
+            newCmd.AddRawSQLText(ADOMod.SQLLeftOuterJoin(billedAssignmentSchema.TableName, billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, False), BAAccounts.TableName, BAAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID, False)))
             newCmd.AddWhereClause()
-            newCmd.AddSQLExpression(billedAssignmentSchema.Fn(BilledAssignment.Fields.ParentBilledAssignmentGUID, False), "=", billAssnGuid, DbType.Guid)
+            newCmd.AddSQLExpression(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.ParentBilledAssignmentGUID, False), "=", billAssnGuid, DbType.Guid)
 
             newCmd.AddGroupByClause()
-            newCmd.AddRawSQLText(billedAssignmentSchema.Fn(BilledAssignment.Fields.GUID, True))
+            newCmd.AddRawSQLText(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, True))
 
             newCmd.AddHavingClause()
             newCmd.AddRawSQLText("(COUNT(")
@@ -341,7 +341,7 @@ Partial Class BillExecution
             If dt Is Nothing OrElse dt.Rows.Count = 0 Then Return
 
             'Get Column Number for LH Guid = "GUID"
-            Dim colGUID As Integer = dt.Columns(billedAssignmentSchema.Fn(BilledAssignment.Fields.GUID, False)).Ordinal
+            Dim colGUID As Integer = dt.Columns(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, False)).Ordinal
             Dim billAssnItemGuid As Guid
 
             Try
@@ -389,12 +389,12 @@ Partial Class BillExecution
             End If
 
 
-            LogUpdateMessage($"Looking for one time charges not billed.  BilledAssnGUID = {billAssnGuid.ToString()}", Table.ServiceManagerLogging.NotificationLevel.Debug)
+            LogUpdateMessage($"Looking for one time charges not billed.  BilledAssnGUID = {billAssnGuid.ToString()}", Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
             Dim chkduration As Stopwatch = Stopwatch.StartNew
 
             Dim result As IEnumerable(Of DTOView.EquipmentServiceItemAssignedList.DTOBasic) = m_executionCommands.CmdOneTimeChargesNotBilled.LoadAll(billAssnGuid, accountStartDate, accountEndDate)
             chkduration.Stop()
-            LogUpdateMessage($"Looking for one time charges not billed finished in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Debug)
+            LogUpdateMessage($"Looking for one time charges not billed finished in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
 
             Return result
 
@@ -445,7 +445,7 @@ Partial Class BillExecution
                 ExecuteBill__OneTimeCharges_BillSingleItem(newBillRecord, accountGuid, objItem.GUID, OneTimeCharge, cnxBillItem, orgGuid, siteGuid, itemIsMissionFunded, defaultTypeOfService)
 
                 itemDuration.Stop()
-                LogUpdateMessage($"Billing one time charges - finished record - took {itemDuration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Debug)
+                LogUpdateMessage($"Billing one time charges - finished record - took {itemDuration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
             Next
             chkduration.Stop()
             LogUpdateMessage($"Billing one time charges finished in {chkduration.Elapsed.TotalMinutes} minutes.", Table.ServiceManagerLogging.NotificationLevel.Standard)
@@ -461,7 +461,7 @@ Partial Class BillExecution
             'Behaviors are used for extensibility purposes (works with billing policy)
             If dtoCharge.OneTimeCost.GetValueOrDefault(Decimal.Zero) = 0 Then
                 Dim policy = ResolveZeroCostBillingPolicy(dtoCharge)
-                If policy <> EquipmentServiceType.ZeroCostBillingPolicy.DoNotExcludeZeroResults Then Return False
+                If policy <> DTO.Table.EquipmentServiceType.ZeroCostBillingPolicy.DoNotExcludeZeroResults Then Return False
             End If
 
             Select Case ResolveChargeSourceBillingPolicy(dtoCharge)

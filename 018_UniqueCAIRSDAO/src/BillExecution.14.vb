@@ -360,7 +360,7 @@ Partial Class BillExecution
 
             Dim stpWatch = Stopwatch.StartNew
             LogUpdateMessage($"Loading recurring charges not billed.  BilledAssnGUID = {billAssnGuid.ToString}",
-                             Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+                             Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             Dim hasAccount As Boolean
 
             ' Finally logs the elapsed time even when the load throws. hasAccount is set before
@@ -381,7 +381,7 @@ Partial Class BillExecution
             Finally
                 stpWatch.Stop()
                 LogUpdateMessage($"Finished loading recurring charges.  Total time to load in minutes: {stpWatch.Elapsed.TotalMinutes.ToString}.  Has Account Management = {hasAccount.ToString}",
-                                 Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+                                 Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             End Try
         End Function
 

@@ -439,19 +439,19 @@ Partial Friend Class BillExecution
 
         Public Property LeftPosition() As Single
             Get
-                Return CSng(m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.left_pos)))
+                Return CSng(m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.Left_Position)))
             End Get
             Set(ByVal Value As Single)
-                m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.left_pos)) = Value
+                m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.Left_Position)) = Value
             End Set
         End Property
 
         Public Property TopPosition() As Single
             Get
-                Return CSng(m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.top_pos)))
+                Return CSng(m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.Top_Position)))
             End Get
             Set(ByVal Value As Single)
-                m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.top_pos)) = Value
+                m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.Top_Position)) = Value
             End Set
         End Property
 
@@ -480,7 +480,7 @@ Partial Friend Class BillExecution
 
         Public ReadOnly Property ImageBinary() As Object
             Get
-                Return m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.image_binary))
+                Return m_drBillOverlay(m_schOverlay.Fn(Schema.BillOverlay.Fields.Image_Binary_Data))
             End Get
         End Property
 

@@ -261,7 +261,7 @@ Partial Friend Class BillExecution
             Dim viwPRBC As New CAIRS.Common.Schema.View.PortalBalanceCombined
 
             'Get Bill History Record.
-            Dim srchFilter As New Search.Item(viwPRBC.Fn(CAIRS.Common.Schema.BilledHistory.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
+            Dim srchFilter As New Search.Item(viwPRBC.Fn(CAIRS.Common.Schema.BilledHistory.Fields.GUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
 
             Dim rsObj As DataTable = m_daoBaseClass.DoSelectWithoutDisplay(viwPRBC.ViewName, srchFilter, False, , , "*")
 
@@ -554,7 +554,7 @@ Partial Friend Class BillExecution
 
             'Build a Select Statement
             'Account Information
-            selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schAcct.Fn(CAIRS.Common.Schema.BillingAccount.Fields.AccountNumber, True)))
+            selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schAcct.Fn(CAIRS.Common.Schema.BillingAccount.Fields.Account_Number, True)))
 
             selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.OriginalStartDate, True)))
             selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.OriginalEndDate, True)))
@@ -589,11 +589,11 @@ Partial Friend Class BillExecution
             bldr.AddSelectClauseWithFieldList(selFldList)
             bldr.AddFromClause()
 
-            bldr.AddInnerJoin(schBH.TableName, schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.BillingAccountGUID), schAcct.TableName, schAcct.Fn(CAIRS.Common.Schema.BillingAccount.Fields.BillingAccountGUID))
+            bldr.AddInnerJoin(schBH.TableName, schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.BillingAccountGUID), schAcct.TableName, schAcct.Fn(CAIRS.Common.Schema.BillingAccount.Fields.GUID))
 
             bldr.AddWhereClause()
 
-            bldr.AddSQLExpression(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.BilledHistoryGUID, True), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
+            bldr.AddSQLExpression(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.GUID, True), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
 
             Using cmd As System.Data.Common.DbCommand = bldr.BuildDbCommand
 
@@ -631,10 +631,10 @@ Partial Friend Class BillExecution
             ' PCARD accounts get the caption "Funding" and all other account types get
             ' "Payments". Both use the same list action and total.
             If m_helpBillRecord.Values.AccountType = CAIRS.Common.Schema.BillingAccount.Account_Type.PCARD Then
-                Return GetReportData__ByListActionKey("BillingAccountFunding.LIST.ForBill", "Funding", schPR.ViewName, schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.Amount), schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.BilledHistoryGUID))
+                Return GetReportData__ByListActionKey("BillingAccountFunding.LIST.ForBill", "Funding", schPR.ViewName, schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.Amount_Due), schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.BilledHistoryGUID))
 
             Else
-                Return GetReportData__ByListActionKey("BillingAccountFunding.LIST.ForBill", "Payments", schPR.ViewName, schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.Amount), schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.BilledHistoryGUID))
+                Return GetReportData__ByListActionKey("BillingAccountFunding.LIST.ForBill", "Payments", schPR.ViewName, schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.Amount_Due), schPR.Fn(CAIRS.Common.Schema.View.BillingAccountFundingList.Fields.BilledHistoryGUID))
             End If
 
         End Function

@@ -34,44 +34,44 @@ Partial Friend Class BillExecution
         Private Function ExportAdjustmentsToXLSX_GetFieldList() As List(Of DAODataCommand.ISelectField)
             Dim result As New List(Of DAODataCommand.ISelectField)
 
-            Dim schAdjustment As New BillingAccountAdjustment
-            Dim schSite As New Site
+            Dim schAdjustment As New Common.Schema.BillingAccountAdjustment
+            Dim schSite As New Common.Schema.Site
             Dim schOrgData As New OrgData
-            Dim schTos As New TypeOfService
+            Dim schTos As New Common.Schema.TypeOfService
 
             ' Joins the organization code and name with a ' ~~~ ' separator using + string
             ' concatenation in SQL; if either part is NULL the whole value is NULL.
             Dim caseExpression As String = schOrgData.Fn(OrgData.Fields.Code) & " + ' ~~~ ' + " & schOrgData.Fn(OrgData.Fields.Name)
 
-            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(BillingAccountAdjustment.Fields.Comments)))
-            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(BillingAccountAdjustment.Fields.CreateDate)))
-            result.Add(DAODataCommand.SelectField.CreateMatching(schTos.Fn(TypeOfService.Fields.Name)))
-            result.Add(DAODataCommand.SelectField.CreateMatching(schSite.Fn(Site.Fields.Name)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Comments)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.CreateDate)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schTos.Fn(Common.Schema.TypeOfService.Fields.Name)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schSite.Fn(Common.Schema.Site.Fields.Site)))
             ' The combined value is aliased with the organization code field name, so readers
             ' find it under that name and not under a separate alias.
             result.Add(DAODataCommand.SelectField.Create(caseExpression, schOrgData.Fn(OrgData.Fields.Code)))
-            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(BillingAccountAdjustment.Fields.FinalCharge)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.FinalCharge)))
 
             Return result
         End Function
         Private Function ExportAdjustmentsToXLSX_GetDBCommand(ByVal daoManager As IDAOManager, ByVal lstSelect As List(Of DAODataCommand.ISelectField)) As System.Data.Common.DbCommand
             Dim cmdBuilder As ICommandBuilder = daoManager.CreateCommandBuilder
 
-            Dim schAdjustment As New BillingAccountAdjustment
-            Dim schSite As New Site
+            Dim schAdjustment As New Common.Schema.BillingAccountAdjustment
+            Dim schSite As New Common.Schema.Site
             Dim schOrgData As New OrgData
-            Dim schTos As New TypeOfService
+            Dim schTos As New Common.Schema.TypeOfService
 
             cmdBuilder.AddSelectClauseWithFieldList(lstSelect)
             cmdBuilder.AddFromClause()
             ' Left outer joins keep adjustments that have no site, type of service or
             ' organization; those columns come back NULL.
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Site.Fields.SiteGUID))
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(BillingAccountAdjustment.Fields.TypeOfService, True), schTos.TableName, schTos.Fn(TypeOfService.Fields.TypeOfServiceGUID), False)
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(BillingAccountAdjustment.Fields.OrgDataGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Common.Schema.Site.Fields.SiteGUID))
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.TypeOfServiceGUID, True), schTos.TableName, schTos.Fn(Common.Schema.TypeOfService.Fields.TypeOfServiceGUID), False)
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrgDataGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
             cmdBuilder.AddWhereClause()
             ' Only adjustments of the current bill are exported.
-            cmdBuilder.AddSQLExpression(schAdjustment.Fn(BillingAccountAdjustment.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
+            cmdBuilder.AddSQLExpression(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
 
             Return cmdBuilder.BuildDbCommand()
         End Function

@@ -150,7 +150,7 @@ Partial Class BillExecution
             Dim sch As New AccountsPendingStatusChange
             ' Rows are ordered by pending change date, so the first row after sorting is the
             ' one shown.
-            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(BillingAccount.Fields.BillingAccountGUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, " ORDER BY " & sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate), 1, "*", Nothing, False)
+            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(Schema.BillingAccount.Fields.GUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, " ORDER BY " & sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate), 1, "*", Nothing, False)
 
             If Not ADOMod.IsDataTableWithRows(dt) Then Return
 
@@ -282,16 +282,16 @@ Partial Class BillExecution
         Private Function currentOverlayRow() As DataRow
             Dim sch As New Schema.BillOverlay
             Dim fnGUID As String = sch.Fn(Schema.BillOverlay.Fields.BillOverlayGUID)
-            Dim fnName As String = sch.Fn(Schema.BillOverlay.Fields.OverlayName)
-            Dim fnLeft As String = sch.Fn(Schema.BillOverlay.Fields.LeftPosition)
-            Dim fnTop As String = sch.Fn(Schema.BillOverlay.Fields.TopPosition)
+            Dim fnName As String = sch.Fn(Schema.BillOverlay.Fields.Overlay_Name)
+            Dim fnLeft As String = sch.Fn(Schema.BillOverlay.Fields.Left_Position)
+            Dim fnTop As String = sch.Fn(Schema.BillOverlay.Fields.Top_Position)
             Dim fnRight As String = sch.Fn(Schema.BillOverlay.Fields.RightPosition)
             Dim fnBottom As String = sch.Fn(Schema.BillOverlay.Fields.BottomPosition)
-            Dim fnWidth As String = sch.Fn(Schema.BillOverlay.Fields.LineLength)
-            Dim fnHeight As String = sch.Fn(Schema.BillOverlay.Fields.LineThickness)
+            Dim fnWidth As String = sch.Fn(Schema.BillOverlay.Fields.Line_Length)
+            Dim fnHeight As String = sch.Fn(Schema.BillOverlay.Fields.Line_Thickness)
             Dim fnText As String = sch.Fn(Schema.BillOverlay.Fields.Text)
-            Dim fnType As String = sch.Fn(Schema.BillOverlay.Fields.ElementType)
-            Dim fnData As String = sch.Fn(Schema.BillOverlay.Fields.ImageBinary)
+            Dim fnType As String = sch.Fn(Schema.BillOverlay.Fields.Element_Type)
+            Dim fnData As String = sch.Fn(Schema.BillOverlay.Fields.Image_Binary_Data)
 
             ' This request is used only for the columns of the returned table. NewRow creates
             ' a detached row that is never added to that table.
@@ -478,10 +478,10 @@ Partial Class BillExecution
             Dim sch As New Schema.BillOverlay
             ' Only the font name is tested for DBNull. Size and style are cast directly, so
             ' rows that carry a font name must also carry both.
-            If Not TypeOf (drOverlay(sch.Fn(Schema.BillOverlay.Fields.FontName))) Is DBNull Then
-                ApplyCustomFont(myText, CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.FontName)), String),
-                                CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.FontSize)), Single),
-                                CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.FontStyle)), FontStyle))
+            If Not TypeOf (drOverlay(sch.Fn(Schema.BillOverlay.Fields.Font_Name))) Is DBNull Then
+                ApplyCustomFont(myText, CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.Font_Name)), String),
+                                CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.Font_Size)), Single),
+                                CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.Font_Style)), FontStyle))
             End If
         End Sub
 
@@ -523,8 +523,8 @@ Partial Class BillExecution
                         Dim sch As New SubscriberBillingAccountView
                         Dim dt As DataTable = GetSubscriberByBillingAccountGUID()
                         If ADOMod.IsDataTableWithRows(dt) Then
-                            Dim first As String = IsItDBNull.GetString(dt.Rows(0)(sch.Fn(SubscriberBillingAccountView.Fields.FirstName)), False)
-                            Dim last As String = IsItDBNull.GetString(dt.Rows(0)(sch.Fn(SubscriberBillingAccountView.Fields.LastName)), False)
+                            Dim first As String = IsItDBNull.GetString(dt.Rows(0)(sch.Fn(SubscriberBillingAccountView.Fields.First_Name)), False)
+                            Dim last As String = IsItDBNull.GetString(dt.Rows(0)(sch.Fn(SubscriberBillingAccountView.Fields.Last_Name)), False)
                             ' Only the first name is trimmed before joining, then the whole
                             ' result is trimmed. " Ann " and "Lee " give "Ann Lee", and a
                             ' blank first name gives just "Lee".
@@ -561,7 +561,7 @@ Partial Class BillExecution
                             ' day(s)."
                             Dim isOverdue As Boolean = CType(dt.Rows(0)(sch.FnStanding(Schema.View.AccountBalanceWithStanding.AdditionalFields.AccountStatus)), Byte) = 1
                             If isOverdue Then
-                                Dim dayBehind As Integer = CType(dt.Rows(0)(sch.Fn(Schema.View.AccountDaysPastDue.Fields.DaysPastDue)), Integer)
+                                Dim dayBehind As Integer = CType(dt.Rows(0)(sch.Fn(Schema.View.AccountDaysPastDue.Fields.Days_Past_Due)), Integer)
                                 m_AccountOverdueStatus &= " by " & CType(dayBehind, String) & " day(s)"
                             End If
                             m_AccountOverdueStatus &= "."
@@ -584,7 +584,7 @@ Partial Class BillExecution
                     Dim sch As New Schema.View.AccountBalanceUnofficialComplete
                     Dim dt As DataTable = GetAccountBalanceCompleteDataTable()
                     If ADOMod.IsDataTableWithRows(dt) Then
-                        Dim obj As Object = dt.Rows(0)(sch.Fn(Schema.View.AccountDaysPastDue.Fields.AccountStatus))
+                        Dim obj As Object = dt.Rows(0)(sch.Fn(Schema.View.AccountDaysPastDue.Fields.Status))
                         If Not obj Is DBNull.Value Then
                             Me.m_AccountStatus = CType(CType(obj, Byte), Schema.BillingAccount.Status)
                         End If

@@ -178,20 +178,20 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.PrimaryKey, True))
+		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.WorkOrder, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.ClrGUID, True))
 
 		cmdBuilder.AddRawSQLText(" FROM ")
-		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schWorkOrder.TableName, schWorkOrder.Fn(Schema.WorkOrderMain.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schWorkOrder.TableName, schWorkOrder.Fn(Schema.WorkOrderMain.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		cmdBuilder.AddSQLExpression(schAssoc.BilledAssignmentGUIDFieldName, " IS ", DBNull.Value, DbType.Guid)
 
 		Dim dtMissing As DataTable = helperDAO.FillDataTable(cmdBuilder.BuildDbCommand(True), schAssoc.TableName, False, False)
 		' ClrGUID fills the site column of the new billed record.
-		AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.WorkOrder, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.ClrGUID, False)).Ordinal, -1)
+		AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.WorkOrder, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.ClrGUID, False)).Ordinal, -1)
 	End Sub
 
 	''' <summary>

@@ -42,10 +42,10 @@ Friend Partial Class BillExecution
         End Sub
 
         Private Function ExecuteTotalBill_GetBillCycle() As DataTable
-            Dim searchCycle As New Search.Item(SchCycle.Fn(BillingCyclePlan.Fields.AccountType, False), "=", AccountType, DbType.Byte, "", Search.SimpleSqlFunctionType.None)
+            Dim searchCycle As New Search.Item(SchCycle.Fn(Schema.BillingCyclePlan.Fields.Account_Type, False), "=", AccountType, DbType.Byte, "", Search.SimpleSqlFunctionType.None)
             ' Cycles come back ordered by StartDayMonth. The loops below take the first cycle
             ' that matches, and periodStartDate is taken from the first row.
-            Return m_myDAO.DoSelectWithoutDisplay(SchCycle.TableName, searchCycle, True, " ORDER BY " & SchCycle.Fn(BillingCyclePlan.Fields.StartDayMonth, False), 0, "*", Nothing, False)
+            Return m_myDAO.DoSelectWithoutDisplay(SchCycle.TableName, searchCycle, True, " ORDER BY " & SchCycle.Fn(Schema.BillingCyclePlan.Fields.StartDayMonth, False), 0, "*", Nothing, False)
         End Function
 
         Public ReadOnly Property AccountType() As Schema.BillingAccount.Account_Type
@@ -72,7 +72,7 @@ Friend Partial Class BillExecution
         ''' counted and logged on Progress.
         ''' </summary>
         Public Function GetNextBillHistoryToRun(ByVal bacGuid As Guid, ByVal schHistory As BilledHistory, ByVal dtLastBillHistory As DataTable,
-                                                ByVal schManageAcct As AccountStatusManagement, ByVal dtManageAcct As DataTable) As DataRow
+                                                ByVal schManageAcct As Schema.AccountStatusManagement, ByVal dtManageAcct As DataTable) As DataRow
             Dim todayDate As Date = Now.Date
             Dim nextBillDateData As NextBillDateInfo
 
@@ -82,7 +82,7 @@ Friend Partial Class BillExecution
                 ' Only the first row is read, so callers must put the latest bill first. The
                 ' next period starts the day after its ToDate, so a bill ending 31 March makes
                 ' the next one start 1 April.
-                nextBillDateData.NextStartDate = CDate(dtLastBillHistory.Rows(0).Item(schHistory.Fn(BilledHistory.Fields.ToDate, False)))
+                nextBillDateData.NextStartDate = CDate(dtLastBillHistory.Rows(0).Item(schHistory.Fn(BilledHistory.Fields.Bill_To_Date, False)))
 
                 nextBillDateData.NextStartDate = DateAdd(DateInterval.Day, 1, nextBillDateData.NextStartDate.Value)
             Else
@@ -98,8 +98,8 @@ Friend Partial Class BillExecution
             End If
 
             If IsDataTableWithRows(dtManageAcct) Then
-                Dim effectiveDateColOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(AccountStatusManagement.Fields.EffectiveDate, False)).Ordinal
-                Dim statusOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(AccountStatusManagement.Fields.DocuTapeAcctStatus, False)).Ordinal
+                Dim effectiveDateColOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.EffectiveDate, False)).Ordinal
+                Dim statusOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.DocuTapeAcctStatus, False)).Ordinal
                 Dim drMatch As DataRow = Nothing
 
                 ' Starting from OPEN means that when the first change in the table is already
@@ -154,9 +154,9 @@ Friend Partial Class BillExecution
             End If
             'set the first start date of the first period
 
-            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(BillingCyclePlan.Fields.FromDayMonth, False)).Ordinal
-            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(BillingCyclePlan.Fields.ToDayMonth, False)).Ordinal
-            Dim periodTypeColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(BillingCyclePlan.Fields.PeriodType, False)).Ordinal
+            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.FromDayMonth, False)).Ordinal
+            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.ToDayMonth, False)).Ordinal
+            Dim periodTypeColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.PeriodType, False)).Ordinal
 
             'Determine next bill to date
             Dim periodStartDate As Date?
@@ -202,16 +202,16 @@ Friend Partial Class BillExecution
         End Function
 
         Private Function ReturnFirstBillFromDateForNewAccount_GetAccountCreatedDate(ByVal bacGuid As Guid) As Date?
-            Dim schBillingAccount As New BillingAccount
+            Dim schBillingAccount As New Schema.BillingAccount
             Dim coreMgr As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
             Dim coreCommand As ICommandBuilder = coreMgr.CreateCommandBuilder
 
             coreCommand.AddSelectClause()
-            coreCommand.AddRawSQLText(schBillingAccount.Fn(BillingAccount.Fields.CreatedDate, False))
+            coreCommand.AddRawSQLText(schBillingAccount.Fn(Schema.BillingAccount.Fields.Created_Date, False))
             coreCommand.AddFromClause()
             coreCommand.AddRawSQLText(schBillingAccount.TableName)
             coreCommand.AddWhereClause()
-            coreCommand.AddSQLExpression(schBillingAccount.Fn(BillingAccount.Fields.GUID, False), "=", bacGuid, DbType.Guid)
+            coreCommand.AddSQLExpression(schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), "=", bacGuid, DbType.Guid)
 
             Using dbCmd As System.Data.Common.DbCommand = coreCommand.BuildDbCommand(True)
                 Return TryDate(coreMgr.ExecutionManager.ExecuteScalar(dbCmd))
@@ -262,9 +262,9 @@ Friend Partial Class BillExecution
                         Dim bacAssocBilledAssnGuid As Guid = myBillMgr.GetBilledAssnGuidForRelatedRecord(New BilledAssignmentBACAssoc(), bacGuid)
 
                         If Not bacAssocBilledAssnGuid = Nothing Then
-                            Dim schEquipServAssnItem As New EquipmentServiceAssignedItem
-                            Dim fromDateCol As String = schEquipServAssnItem.Fn(EquipmentServiceAssignedItem.Fields.FromDate, False)
-                            Dim billedAssnGUIDCol As String = schEquipServAssnItem.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceAssignmentGUIDFK, False)
+                            Dim schEquipServAssnItem As New Schema.EquipmentServiceAssignedItem
+                            Dim fromDateCol As String = schEquipServAssnItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.FromDate, False)
+                            Dim billedAssnGUIDCol As String = schEquipServAssnItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceAssignmentGUIDFK, False)
                             Dim sql As New DAOHelper.DAOCommandBuilder(myDAO)
 
                             sql.AddRawSQLText("SELECT TOP 1 ")
@@ -287,8 +287,8 @@ Friend Partial Class BillExecution
                     Dim sql As New DAOHelper.DAOCommandBuilder(myDAO)
                     ' Column names come from these enum member names through ToString, so
                     ' renaming the members changes the SQL.
-                    Dim workOrderMainCols As WorkOrderMain.Fields = WorkOrderMain.Fields.WorkOrderAssignedDate
-                    Dim workOrderMainFKCol As WorkOrderMain.Fields = WorkOrderMain.Fields.BillingAccountFK
+                    Dim workOrderMainCols As Schema.WorkOrderMain.Fields = Schema.WorkOrderMain.Fields.WorkOrderAssignedDate
+                    Dim workOrderMainFKCol As Schema.WorkOrderMain.Fields = Schema.WorkOrderMain.Fields.BillingAccountFK
 
                     sql.AddRawSQLText("SELECT TOP 1 ")
                     sql.AddRawSQLText(workOrderMainCols.ToString)
@@ -316,9 +316,9 @@ Friend Partial Class BillExecution
 
             'Now that we know a date, find the next date that is valid
             'when comparing a month and day only
-            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(BillingCyclePlan.Fields.FromDayMonth, False)).Ordinal
-            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(BillingCyclePlan.Fields.ToDayMonth, False)).Ordinal
-            Dim periodTypeColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(BillingCyclePlan.Fields.PeriodType, False)).Ordinal
+            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.FromDayMonth, False)).Ordinal
+            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.ToDayMonth, False)).Ordinal
+            Dim periodTypeColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.PeriodType, False)).Ordinal
             Dim intRow As Integer = 0
 
             For Each dr As DataRow In m_dtCycle.Rows

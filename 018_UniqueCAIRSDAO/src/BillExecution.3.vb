@@ -221,7 +221,7 @@ Partial Friend Class BillExecution
 
             billMgr.ExecuteBill(currentBill)
 
-            If Not processManager Is Nothing Then processManager.UpdateMessage("Finalizing bill for this account.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            If Not processManager Is Nothing Then processManager.UpdateMessage("Finalizing bill for this account.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
             ' This is set only after ExecuteBill returns, so a failed run never gets a
             ' completion time.
@@ -238,7 +238,7 @@ Partial Friend Class BillExecution
                 MyBase.DoUpdate(p_modelState)
             End If
 
-            If Not processManager Is Nothing Then processManager.UpdateMessage("Billing completed for this account.", DTO.Table.ServiceManagerLogging.NotificationLevel.Information)
+            If Not processManager Is Nothing Then processManager.UpdateMessage("Billing completed for this account.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
             Return currentBill
         End Using
     End Function
@@ -412,14 +412,14 @@ Partial Friend Class BillExecution
         If ds.Tables.Contains("PortalBalanceCombinedDetail") Then
             Dim dt As DataTable = ds.Tables("PortalBalanceCombinedDetail")
             If accountType = Schema.BillingAccount.Account_Type.Expense Then
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeCharge.ToString, "One-Time Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.RecurringCharge.ToString, "Recurring Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.CallCharge.ToString, "Call Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_OneTime_Charge.ToString, "One-Time Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Recurring_Charge.ToString, "Recurring Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Call Charge")
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Payment.ToString, "Payment")
             Else
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeCharge.ToString, "Reimbursable One-Time Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.RecurringCharge.ToString, "Reimbursable Recurring Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.CallCharge.ToString, "Reimbursable Call Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_OneTime_Charge.ToString, "Reimbursable One-Time Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Recurring_Charge.ToString, "Reimbursable Recurring Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Reimbursable Call Charge")
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Payment.ToString, "Funding")
             End If
 
@@ -434,14 +434,14 @@ Partial Friend Class BillExecution
         If ds.Tables.Contains("PortalBalanceCombined") Then
             Dim dt As DataTable = ds.Tables("PortalBalanceCombined")
             If accountType = Schema.BillingAccount.Account_Type.Expense Then
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeCharge.ToString, "One-Time Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.RecurringCharge.ToString, "Recurring Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.CallCharge.ToString, "Call Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_OneTime_Charge.ToString, "One-Time Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Recurring_Charge.ToString, "Recurring Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Call Charge")
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Payment.ToString, "Payment")
             Else
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeCharge.ToString, "Reimbursable One-Time Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.RecurringCharge.ToString, "Reimbursable Recurring Charge")
-                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.CallCharge.ToString, "Reimbursable Call Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_OneTime_Charge.ToString, "Reimbursable One-Time Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Recurring_Charge.ToString, "Reimbursable Recurring Charge")
+                SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Reimbursable Call Charge")
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Payment.ToString, "Funding")
             End If
             SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeMissionFundedCharge.ToString, "Mission Funded One-Time Charge")

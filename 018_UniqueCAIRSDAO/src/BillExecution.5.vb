@@ -71,25 +71,25 @@ Partial Friend Class BillExecution
         ' DISTINCT returns each from/to period pair once, even when several billed history
         ' rows share the same period.
         cmdBuilder.AddRawSQLText(" SELECT DISTINCT ")
-        cmdBuilder.AddRawSQLText(schBilledHistory.Fn(BilledHistory.Fields.BillFromDate))
+        cmdBuilder.AddRawSQLText(schBilledHistory.Fn(BilledHistory.Fields.Bill_From_Date))
         cmdBuilder.AddCommaToSQLText()
-        cmdBuilder.AddRawSQLText(schBilledHistory.Fn(BilledHistory.Fields.BillToDate))
+        cmdBuilder.AddRawSQLText(schBilledHistory.Fn(BilledHistory.Fields.Bill_To_Date))
         cmdBuilder.AddRawSQLText(" FROM " & schBilledHistory.TableName)
         cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName & " ON ")
-        cmdBuilder.AddRawSQLText(schBillingAccount.Fn(BillingAccount.Fields.BillingAccountGUID) & " = " & schBilledHistory.Fn(BilledHistory.Fields.BillingAccountGUID))
+        cmdBuilder.AddRawSQLText(schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID) & " = " & schBilledHistory.Fn(BilledHistory.Fields.BillingAccountGUID))
 
         cmdBuilder.AddRawSQLText(" WHERE ")
         ' Both date comparisons are strict. A period whose from date equals FromDate, or whose
         ' to date equals ToDate, is left out, so only periods earlier than the given range
         ' come back.
-        cmdBuilder.AddSQLExpression(schBilledHistory.Fn(BilledHistory.Fields.BillFromDate), " < ", schBilledHistory.Fn(BilledHistory.Fields.BillFromDate, False), billFromDate, DbType.DateTime)
+        cmdBuilder.AddSQLExpression(schBilledHistory.Fn(BilledHistory.Fields.Bill_From_Date), " < ", schBilledHistory.Fn(BilledHistory.Fields.Bill_From_Date, False), billFromDate, DbType.DateTime)
 
         cmdBuilder.AddRawSQLText(" AND ")
-        cmdBuilder.AddSQLExpression(schBilledHistory.Fn(BilledHistory.Fields.BillToDate), " < ", schBilledHistory.Fn(BilledHistory.Fields.BillToDate, False), billToDate, DbType.DateTime)
+        cmdBuilder.AddSQLExpression(schBilledHistory.Fn(BilledHistory.Fields.Bill_To_Date), " < ", schBilledHistory.Fn(BilledHistory.Fields.Bill_To_Date, False), billToDate, DbType.DateTime)
         cmdBuilder.AddRawSQLText(" AND ")
         ' Limits the rows to the one billing account; the join to the billing account table is
         ' what makes its GUID available for this filter.
-        cmdBuilder.AddSQLExpression(schBillingAccount.Fn(BillingAccount.Fields.BillingAccountGUID), " = ", schBillingAccount.Fn(BillingAccount.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID), " = ", schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), billingAccountGuid, DbType.Guid)
 
         Return cmdBuilder.BuildDbCommand(True)
     End Function
@@ -131,7 +131,7 @@ Partial Friend Class BillExecution
     Private Sub ListBillsByDistribution(ByVal p_modelState As ModelState)
         ' Sorts by account number, then newest billing period first within each account.
         MyBase.DoList(p_modelState, "BillExecution.List.BillsByDelivery", Nothing, _
-             " ORDER BY " & View.BillsByDeliveryMethod.Fields.AccountNumber.ToString & "," & View.BillsByDeliveryMethod.Fields.BillToDate.ToString & " DESC")
+             " ORDER BY " & View.BillsByDeliveryMethod.Fields.Account_Number.ToString & "," & View.BillsByDeliveryMethod.Fields.Bill_To_Date.ToString & " DESC")
     End Sub
 
 #End Region
@@ -257,9 +257,9 @@ Partial Friend Class BillExecution
         fldEmail = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliverPreference_Email)
         fldFolder = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliverPreference_Folder)
         lastDistributionAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.LastDistributionAttempt)
-        lastBillToDate = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.BillToDate)
+        lastBillToDate = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Bill_To_Date)
         deliveryPreference = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliveryPreference)
-        lastDeliveryAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.LastDeliveryAttemptDate)
+        lastDeliveryAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Last_Delivery_Attempt_Date)
 
         ' A row matches when it already has a last delivery attempt date. When folder delivery
         ' is off, a row also matches when neither its mail nor its email preference is "do not
@@ -343,7 +343,7 @@ Partial Friend Class BillExecution
 
         ' Matches exactly one billed history record by its GUID; Fn with False gives the
         ' unqualified column name.
-        searchBilledHistory = New Item(schBilledHistory.Fn(BilledHistory.Fields.BilledHistoryGUID, False), "=", billedHistoryGuid, System.Data.DbType.Guid)
+        searchBilledHistory = New Item(schBilledHistory.Fn(BilledHistory.Fields.GUID, False), "=", billedHistoryGuid, System.Data.DbType.Guid)
         dataBilledHistory = MyBase.DoSelectWithoutDisplay(schBilledHistory.TableName, searchBilledHistory, False)
         helpHist = New History(schBilledHistory, dataBilledHistory)
 

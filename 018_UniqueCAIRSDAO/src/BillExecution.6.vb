@@ -413,11 +413,11 @@ Partial Class BillExecution
                                                                               ByVal processManager As Common.Helpers.DAOCore.Log.ServiceLogHelper)
 
         '1) Get account folders that no longer have an account
-        processManager.UpdateMessage("Deleting account folders for deleted accounts.", DTO.Table.ServiceManagerLogging.NotificationLevel.INFO)
+        processManager.UpdateMessage("Deleting account folders for deleted accounts.", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
         ' -1 reports an unknown total while the query runs.
         processManager.UpdateTotalRecordsToProcess(-1)
         Dim schema As New Common.Schema.BillingAccountFolderAssoc
-        Dim itemNoAccount As New Utilities.Search.Item(schema.Fn(Common.Schema.BillingAccountFolderAssoc.Fields.BillingAccountNameGUID, False), _
+        Dim itemNoAccount As New Utilities.Search.Item(schema.Fn(Common.Schema.BillingAccountFolderAssoc.Fields.BillingAccountGUID, False), _
                                                          " IS ", _
                                                          DBNull.Value, _
                                                          DbType.Guid, _
@@ -485,14 +485,14 @@ Partial Class BillExecution
         Dim smBills As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' The comparison is strictly less than, so a bill whose BillToDate equals the cutoff is
         ' kept.
-        smBills.AddItemToSearch(New Utilities.Search.Item(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.BillToDate), _
+        smBills.AddItemToSearch(New Utilities.Search.Item(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.Bill_To_Date), _
                                                           "<", _
                                                           maxDateAllowed, _
                                                           DbType.Date, _
                                                           "", _
                                                           Utilities.Search.SimpleSqlFunctionType.None))
         ' The account type enum is compared as a Byte to match the view column.
-        smBills.AddItemToSearch(New Utilities.Search.Item(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.AccountType), _
+        smBills.AddItemToSearch(New Utilities.Search.Item(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.Account_Type), _
                                                    "=", _
                                                    CType(accountType, Byte), _
                                                    DbType.Byte, _
@@ -529,7 +529,7 @@ Partial Class BillExecution
                 ' With no distribution path, no folder is touched, but the association GUID is
                 ' still collected below, so the record is removed anyway.
                 If folderText <> String.Empty Then
-                    Dim billFolder = rowFolder(schema.Fn(Common.Schema.BilledHistoryFolderAssoc.Fields.FolderName, False)).ToString
+                    Dim billFolder = rowFolder(schema.Fn(Common.Schema.BilledHistoryFolderAssoc.Fields.Folder_Name, False)).ToString
                     ' The folder name is joined to the distribution path first, and that result is
                     ' then placed under the system setting path.
                     billFolder = GetBillFolderFullPath(folderText, billFolder)

@@ -98,7 +98,7 @@ Partial Friend Class BillExecution
                     accountSubFolderName = DeliverBill__GetAccountFolder(accountGUID, settings)
                     If accountSubFolderName <> String.Empty Then
 
-                        Dim billSubFolderName As String = roRolledBackBill.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.FolderGUID)).ToString
+                        Dim billSubFolderName As String = roRolledBackBill.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.GUID)).ToString
                         billSubFolderName = GetBillFolderFullPath(accountSubFolderName, billSubFolderName)
 
                         If Directory.Exists(billSubFolderName) Then
@@ -147,7 +147,7 @@ Partial Friend Class BillExecution
         If IsDataTableWithRows(dt) Then 'existing account folder
             row = dt.Rows(0)
             If helpDeliver IsNot Nothing Then
-                Dim existingSubFolderName As String = row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.SubFolderName)).ToString
+                Dim existingSubFolderName As String = row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.Folder_Name)).ToString
                 Dim rootSubFolderName As String = DeliverBill__GetAccountFolder_DefaultRootFolderName(helpDeliver.Values.AccountNumber)
                 ' Renaming happens only when the stored name no longer begins with the account
                 ' number. A suffixed name such as "1001 ~ 3" still matches account "1001" and is
@@ -159,7 +159,7 @@ Partial Friend Class BillExecution
                     ' If the move fails, the row keeps the old name, so the old folder stays in
                     ' use and the rename is tried again on the next delivery.
                     If renamed Then 'If false then we failed to rename
-                        row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.SubFolderName)) = newSubFolderName
+                        row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.Folder_Name)) = newSubFolderName
                         MyBase.DoUpdateWithoutDisplay(dt, Nothing)
                     End If
                 End If
@@ -171,13 +171,13 @@ Partial Friend Class BillExecution
             row = dt.NewRow
             row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.BillingAccountFolderAssocGUID)) = Guid.NewGuid
             row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.BillingAccountGUID)) = billingAccountGUID
-            row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.SubFolderName)) = DeliverBill__GetAccountFolder_NewFolderName(helpDeliver, schFolder)
+            row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.Folder_Name)) = DeliverBill__GetAccountFolder_NewFolderName(helpDeliver, schFolder)
 
             dt.Rows.Add(row)
             MyBase.DoUpdateWithoutDisplay(dt, Nothing)
         End If
 
-        accountSubFolderName = row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.SubFolderName)).ToString
+        accountSubFolderName = row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.Folder_Name)).ToString
         accountFullFolderName = GetAccountFolderFullPath(accountSubFolderName, settings)
 
         If Directory.Exists(accountFullFolderName) = False Then
@@ -237,7 +237,7 @@ Partial Friend Class BillExecution
         ByVal schFolder As BillingAccountFolderAssoc _
     ) As Boolean
 
-        Dim fnSubFolderName As String = schFolder.Fn(BillingAccountFolderAssoc.Fields.SubFolderName)
+        Dim fnSubFolderName As String = schFolder.Fn(BillingAccountFolderAssoc.Fields.Folder_Name)
         ' Account folder names are checked across all accounts, because every account folder sits
         ' directly under the one distribution folder.
         Dim sFilter As New Search.Item(fnSubFolderName, "=", nameToTest, DbType.String)
@@ -276,12 +276,12 @@ Partial Friend Class BillExecution
             row.Item(fnBillingAccountGUID) = billingAccountGUID
             ' The FolderGUID column stores the generated folder name, not a GUID, and that text is
             ' used as the bill subfolder name.
-            row.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.FolderGUID)) = DeliverBill__GetBillFolder_NewFolderName(helpDeliver, schFolder)
+            row.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.GUID)) = DeliverBill__GetBillFolder_NewFolderName(helpDeliver, schFolder)
             dt.Rows.Add(row)
             MyBase.DoUpdateWithoutDisplay(dt, Nothing)
         End If
 
-        Dim billSubFolderName As String = row.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.FolderGUID)).ToString
+        Dim billSubFolderName As String = row.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.GUID)).ToString
         Dim billFullFolderName As String = GetBillFolderFullPath(accountBaseFolder, billSubFolderName)
 
         If Directory.Exists(billFullFolderName) = False Then
@@ -321,7 +321,7 @@ Partial Friend Class BillExecution
             ByVal schFolder As BilledHistoryFolderAssoc _
     ) As Boolean
 
-        Dim fnFolder As String = schFolder.Fn(BilledHistoryFolderAssoc.Fields.FolderGUID)
+        Dim fnFolder As String = schFolder.Fn(BilledHistoryFolderAssoc.Fields.GUID)
         Dim sGroup As New Search.Group
         sGroup.AddItemToSearch(New Search.Item(fnFolder, "=", nameToTest, DbType.String))
         ' Bill folder names only need to be unique within one account, because each bill folder
@@ -473,7 +473,7 @@ Partial Friend Class BillExecution
         Dim guidCertifyID As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(schEntry.TableName, schEntry.Fn(BilledHistoryCertifyAssoc.Fields.CertifyID), historyGuid, schEntry.Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID), False))
         If guidCertifyID <> Guid.Empty Then
             DeleteRecordsMatchingSearch("BillingCertifiedBills", _
-                    New Utilities.Search.Item(BillingCertifiedBills.Fields.CertifyID.ToString, "=", guidCertifyID, DbType.Guid), daoHelp)
+                    New Utilities.Search.Item(Schema.BillingCertifiedBills.Fields.CertifyID.ToString, "=", guidCertifyID, DbType.Guid), daoHelp)
         End If
 
         ' This runs last, after the dependent rows above are gone.
@@ -486,8 +486,8 @@ Partial Friend Class BillExecution
     ''' </summary>
     Private Sub DoRollbackByBillCycleHistory(ByVal p_ModelState As Utilities.ModelState)
         Dim historyGuid As Guid = DirectCast(p_ModelState.HashTable("GUID"), Guid)
-        Dim schBillingCycleHistory As New BillingCycleHistory
-        Dim sFilter As New Utilities.Search.Item(schBillingCycleHistory.Fn(BillingCycleHistory.Fields.BillingCycleHistoryGUID), "=", historyGuid, DbType.Guid)
+        Dim schBillingCycleHistory As New Schema.BillingCycleHistory
+        Dim sFilter As New Utilities.Search.Item(schBillingCycleHistory.Fn(Schema.BillingCycleHistory.Fields.BillingCycleHistoryGUID), "=", historyGuid, DbType.Guid)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(schBillingCycleHistory.TableName, sFilter, True, Nothing, 1, "*", Nothing, False)
 
         Dim schView As New View.BillingCycleHistoryDetailList
@@ -503,7 +503,7 @@ Partial Friend Class BillExecution
         ' back.
         If IsDataTableWithRows(dt) Then
             Dim ro As DataRow = dt.Rows(0)
-            Dim statusFN As String = schBillingCycleHistory.Fn(BillingCycleHistory.Fields.Status)
+            Dim statusFN As String = schBillingCycleHistory.Fn(Schema.BillingCycleHistory.Fields.Status)
             If CByte(ro.Item(statusFN)) = Unique.Utilities.Billing.RunStats.Billed Then
                 ro.Item(statusFN) = CByte(Unique.Utilities.Billing.RunStats.RolledBack)
                 MyBase.DoUpdateWithoutDisplay(dt, Nothing)

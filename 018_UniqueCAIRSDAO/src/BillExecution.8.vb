@@ -22,9 +22,9 @@ Partial Friend Class BillExecution
     Friend Sub DoRollbackBySearch_GetDataFromBillRollbackRequestTable(ByVal p_ModelState As Utilities.ModelState)
         Dim schRequest As New BillingRollbackRequest
         Dim schHistory As New BilledHistory
-        Dim fnStartDate As String = schRequest.Fn(BillingRollbackRequest.Fields.StartDate)
-        Dim fnEndDate As String = schRequest.Fn(BillingRollbackRequest.Fields.EndDate)
-        Dim fnAccountType As String = schRequest.Fn(BillingRollbackRequest.Fields.AccountType)
+        Dim fnStartDate As String = schRequest.Fn(BillingRollbackRequest.Fields.Start_Date)
+        Dim fnEndDate As String = schRequest.Fn(BillingRollbackRequest.Fields.End_Date)
+        Dim fnAccountType As String = schRequest.Fn(BillingRollbackRequest.Fields.Account_Type)
         Dim startDate, endDate As Date
         Dim accountType As Byte?
         Dim status As BillingRollbackRequest.RollbackStatus
@@ -82,7 +82,7 @@ Partial Friend Class BillExecution
 
         Dim totalSuccess, totalFailed, totalNotAllowed As Integer
         Dim accountType As Schema.BillingAccount.Account_Type?
-        Dim keyAccountType As String = BillingAccount.Fields.AccountType.ToString()
+        Dim keyAccountType As String = Schema.BillingAccount.Fields.Account_Type.ToString()
         If p_ModelState.HashTable.Contains(keyAccountType) Then accountType = CType(CByte(p_ModelState.HashTable(keyAccountType)), Schema.BillingAccount.Account_Type)
 
         p_ModelState.HashTable("ServiceManagerProcessesName") = "Rollback Billing"
@@ -99,7 +99,7 @@ Partial Friend Class BillExecution
                 ' Bills of another account type are skipped without being counted in any
                 ' total.
                 If accountType.HasValue Then
-                    Dim accountTypeValue As Object = ExecuteScalarByRecord(BillingAccount.TblName, BillingAccount.Fields.AccountType.ToString(), accountGuid, "GUID", False)
+                    Dim accountTypeValue As Object = ExecuteScalarByRecord(Schema.BillingAccount.TblName, Schema.BillingAccount.Fields.Account_Type.ToString(), accountGuid, "GUID", False)
                     If Not CByte(accountTypeValue) = CInt(accountType.Value) Then
                         Continue For
                     End If
@@ -127,7 +127,7 @@ Partial Friend Class BillExecution
                 End Using
 
                 logHelper.MessagePrefix = "Processing: Successful=" & totalSuccess.ToString() & "  Failed=" & totalFailed.ToString() & "  Can't roll back=" & totalNotAllowed.ToString()
-                logHelper.UpdateMessage(String.Empty, ServiceManagerLogging.NotificationLevel.Information)
+                logHelper.UpdateMessage(String.Empty, ServiceManagerLogging.NotificationLevel.Standard)
             Next
         End Using
 
@@ -251,7 +251,7 @@ Partial Friend Class BillExecution
     ''' cycle failed and is rethrown, and CompleteBilling runs only when nothing escaped.
     ''' </summary>
     Private Sub ExecuteTotalBill_BillAccountsByType(ByVal cycleHelper As BillCycleHelper, ByVal p_modelState As Utilities.ModelState)
-        Dim schAccount As BillingAccount
+        Dim schAccount As Schema.BillingAccount
         Dim srchItem As Utilities.Search.Item
         Dim fnGuid, fnAccountNumber As String
         Dim dtAccounts As DataTable
@@ -261,10 +261,10 @@ Partial Friend Class BillExecution
             DbPause.CheckPauseOrShutdown()
             cycleHelper.Progress.InitializeBilling()
 
-            schAccount = New BillingAccount
-            srchItem = New Utilities.Search.Item(schAccount.Fn(BillingAccount.Fields.AccountType), "=", CByte(cycleHelper.AccountType), DbType.Byte)
-            fnGuid = schAccount.Fn(BillingAccount.Fields.GUID)
-            fnAccountNumber = schAccount.Fn(BillingAccount.Fields.AccountNumber)
+            schAccount = New Schema.BillingAccount
+            srchItem = New Utilities.Search.Item(schAccount.Fn(Schema.BillingAccount.Fields.Account_Type), "=", CByte(cycleHelper.AccountType), DbType.Byte)
+            fnGuid = schAccount.Fn(Schema.BillingAccount.Fields.GUID)
+            fnAccountNumber = schAccount.Fn(Schema.BillingAccount.Fields.Account_Number)
             ' Ordering by GUID keeps the account order the same from one run to the next.
             dtAccounts = MyBase.DoSelectWithoutDisplay(schAccount.TableName, srchItem, False, " ORDER BY " & fnGuid, 0, fnGuid & "," & fnAccountNumber, Nothing, False)
             posGuid = dtAccounts.Columns(fnGuid).Ordinal
@@ -277,7 +277,7 @@ Partial Friend Class BillExecution
                     DbPause.CheckPauseOrShutdown()
                     logHelper.IncrementRecordNumber(False)
                     logHelper.MessagePrefix = "Processing account, " & drAccount(posAccountNumber).ToString()
-                    logHelper.UpdateMessage(String.Empty, ServiceManagerLogging.NotificationLevel.Information)
+                    logHelper.UpdateMessage(String.Empty, ServiceManagerLogging.NotificationLevel.Standard)
                     ' The ": " suffix makes the later detail messages read as "Processing
                     ' account, <number>: <detail>".
                     logHelper.MessagePrefix = logHelper.MessagePrefix & ": "
@@ -305,7 +305,7 @@ Partial Friend Class BillExecution
     Private Sub ExecuteTotalBill_BillAccountsByType_BillSingleAccountIfNeeded(ByVal bacGuid As Guid, ByVal cycleHelper As BillCycleHelper, ByVal processManager As ServiceLogHelper)
         Dim schHistory As New BilledHistory
         Dim dtLastBill As DataTable = ExecuteTotalBill_BillAccountsByType__GetLastBill(bacGuid, schHistory)
-        Dim schManageAcct As New AccountStatusManagement
+        Dim schManageAcct As New Schema.AccountStatusManagement
         Dim dtStatusChanges As DataTable = ExecuteTotalBill_BillAccountsByType__GetAccountStatusChanges(bacGuid, schManageAcct)
 
         If processManager IsNot Nothing Then processManager.UpdateMessage("Determining next bill to run.", ServiceManagerLogging.NotificationLevel.Detail)
@@ -348,7 +348,7 @@ Partial Friend Class BillExecution
     Private Function GetAccountNUmber(ByVal bacGuid As Guid) As String
         Dim accountNumber As String
         Try
-            accountNumber = ExecuteScalarByRecord(BillingAccount.TblName, BillingAccount.Fields.AccountNumber.ToString(), bacGuid, "GUID", False).ToString()
+            accountNumber = ExecuteScalarByRecord(Schema.BillingAccount.TblName, Schema.BillingAccount.Fields.Account_Number.ToString(), bacGuid, "GUID", False).ToString()
             If accountNumber = String.Empty Then accountNumber = "(empty)"
         Catch ex As Exception
             accountNumber = "(unknown)"
@@ -362,14 +362,14 @@ Partial Friend Class BillExecution
         End Using
     End Function
 
-    Private Function ExecuteTotalBill_BillAccountsByType__GetAccountStatusChanges(ByVal bacGuid As Guid, ByVal schManageAcct As AccountStatusManagement) As DataTable
-        Dim fnAccountGuid As String = schManageAcct.Fn(AccountStatusManagement.Fields.BillingAccountGUID)
+    Private Function ExecuteTotalBill_BillAccountsByType__GetAccountStatusChanges(ByVal bacGuid As Guid, ByVal schManageAcct As Schema.AccountStatusManagement) As DataTable
+        Dim fnAccountGuid As String = schManageAcct.Fn(Schema.AccountStatusManagement.Fields.BillingAccountGUID)
         Dim srch As New Utilities.Search.Group
         srch.AddItemToSearch(New Utilities.Search.Item(fnAccountGuid, "=", bacGuid, DbType.Guid))
         ' Status changes without an effective date are left out. The rest are ordered from
         ' earliest to latest effective date.
-        srch.AddItemToSearch(New Utilities.Search.Item(schManageAcct.Fn(AccountStatusManagement.Fields.EffectiveDate), " IS NOT ", DBNull.Value, DbType.Date))
-        Return DoSelectWithoutDisplay(schManageAcct.TableName, srch, False, " ORDER BY " & schManageAcct.Fn(AccountStatusManagement.Fields.EffectiveDate), 0, "*", Nothing, False, False)
+        srch.AddItemToSearch(New Utilities.Search.Item(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.EffectiveDate), " IS NOT ", DBNull.Value, DbType.Date))
+        Return DoSelectWithoutDisplay(schManageAcct.TableName, srch, False, " ORDER BY " & schManageAcct.Fn(Schema.AccountStatusManagement.Fields.EffectiveDate), 0, "*", Nothing, False, False)
     End Function
 
     Private Function DoCreateBillForCycle(ByVal p_modelState As Utilities.ModelState, ByVal processManager As ServiceLogHelper) As Guid
@@ -380,7 +380,7 @@ Partial Friend Class BillExecution
     Private Partial Class BillProgressHelper
         Implements IDisposable
 
-        Private m_schHistory As New BillingCycleHistory
+        Private m_schHistory As New Schema.BillingCycleHistory
         Private m_schDetail As New BillingCycleHistoryDetail
 
         Public AccountType As Schema.BillingAccount.Account_Type
@@ -409,13 +409,13 @@ Partial Friend Class BillExecution
             ' date has passed. Must run before InitializeBilling, which reuses
             ' m_dtCycleHistory and would fail if it were still Nothing.
             Dim srch As New Utilities.Search.Group
-            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(BillingCycleHistory.Fields.BillType), "=", CByte(AccountType), DbType.Byte))
-            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(BillingCycleHistory.Fields.BillCycleState), "=", CByte(0), DbType.Byte))
-            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(BillingCycleHistory.Fields.StartDate), "<=", Now, DbType.Date))
-            m_dtCycleHistory = myDAO.DoSelectWithoutDisplay(m_schHistory.TableName, srch, True, " ORDER BY " & m_schHistory.Fn(BillingCycleHistory.Fields.StartDate), 1, "*", Nothing, False, False)
+            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillType), "=", CByte(AccountType), DbType.Byte))
+            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillCycleState), "=", CByte(0), DbType.Byte))
+            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.StartDate), "<=", Now, DbType.Date))
+            m_dtCycleHistory = myDAO.DoSelectWithoutDisplay(m_schHistory.TableName, srch, True, " ORDER BY " & m_schHistory.Fn(Schema.BillingCycleHistory.Fields.StartDate), 1, "*", Nothing, False, False)
             ' The column ordinal is available even when no row matched, because the table
             ' still carries the schema.
-            m_posPercentComplete = m_dtCycleHistory.Columns(m_schHistory.Fn(BillingCycleHistory.Fields.PercentComplete)).Ordinal
+            m_posPercentComplete = m_dtCycleHistory.Columns(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Percentage_Completed)).Ordinal
 
             Return ADOMod.IsDataTableWithRows(m_dtCycleHistory)
         End Function
@@ -425,16 +425,16 @@ Partial Friend Class BillExecution
                 m_drCycleHistory = m_dtCycleHistory.Rows(0)
             Else
                 m_drCycleHistory = m_dtCycleHistory.NewRow
-                m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.GUID)) = Guid.NewGuid
-                m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BillType)) = AccountType
-                m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.StartDate)) = Now
-                m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.AccountGroups)) = CByte(1)
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.GUID)) = Guid.NewGuid
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillType)) = AccountType
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.StartDate)) = Now
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.AccountGroups)) = CByte(1)
             End If
 
             ' State 1 marks the cycle as started, so LoadManualRequest, which only matches
             ' state 0, will not pick it up again.
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BillCycleState)) = CByte(1)
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.LastUpdated)) = Now
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillCycleState)) = CByte(1)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.LastUpdated)) = Now
 
             ' A newly built row stays Detached until it is added. A loaded row is already in
             ' the table.
@@ -451,7 +451,7 @@ Partial Friend Class BillExecution
             If rollbackSuccessCount > 0 Then
                 ' Overwrites the total rather than adding to it, and is left as is when
                 ' nothing was rolled back.
-                m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.TotalRolledBack)) = rollbackSuccessCount
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TotalRolledBack)) = rollbackSuccessCount
                 SaveChanges()
             End If
         End Sub
@@ -476,23 +476,23 @@ Partial Friend Class BillExecution
         End Function
 
         Public Sub IncTotalClosedOrSuspended()
-            IncAnyTotalField(m_schHistory.Fn(BillingCycleHistory.Fields.TotalSuspended))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TotalSuspended))
         End Sub
 
         Public Sub IncTotalUnassignedAccounts()
-            IncAnyTotalField(m_schHistory.Fn(BillingCycleHistory.Fields.TotalUnassigned))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Unassigned_Accounts))
         End Sub
 
         Public Sub IncTotalUpToDate()
-            IncAnyTotalField(m_schHistory.Fn(BillingCycleHistory.Fields.TotalUpToDate))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TotalUpToDate))
         End Sub
 
         Public Sub IncTotalFailed()
-            IncAnyTotalField(m_schHistory.Fn(BillingCycleHistory.Fields.TotalFailed))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Failed))
         End Sub
 
         Public Sub IncTotalSucceeded()
-            IncAnyTotalField(m_schHistory.Fn(BillingCycleHistory.Fields.TotalSucceeded))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Succeeded))
         End Sub
 
         Private Sub IncAnyTotalField(ByVal fnTotal As String)

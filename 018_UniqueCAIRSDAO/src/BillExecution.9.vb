@@ -36,7 +36,7 @@ Partial Friend Class BillExecution
         ''' </summary>
         ''' <param name="totalAccounts">The total accounts.</param>
         Public Sub SetTotalAccountsCount(ByVal totalAccounts As Integer)
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.TOTAL_ACCOUNTS, False)) = totalAccounts
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TOTAL_ACCOUNTS, False)) = totalAccounts
             Me.SaveChanges()
         End Sub
 
@@ -61,7 +61,7 @@ Partial Friend Class BillExecution
         Private Sub UpdateProgressStatus(ByVal percentComplete As Single, ByVal billsCreated As Integer)
             'Bound to the bill cycle execution progress indicator.
             m_drCycleHistory(m_posPercentComplete) = percentComplete
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BILLS_CREATED, False)) = billsCreated
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILLS_CREATED, False)) = billsCreated
             SaveChanges()
 
         End Sub
@@ -69,10 +69,10 @@ Partial Friend Class BillExecution
         Public Sub CompleteBilling()
             'Bound to the bill cycle execution progress indicator.
             m_drCycleHistory(m_posPercentComplete) = 100
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(BillingCycleStatus.Completed)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(BillingCycleStatus.Completed)
             ' On completion the created count is forced to the total account count, whatever
             ' the last progress update recorded.
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BILLS_CREATED, False)) = m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.TOTAL_ACCOUNTS, False))
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILLS_CREATED, False)) = m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TOTAL_ACCOUNTS, False))
             Me.SaveChanges()
 
             'Verify there are no incomplete bills for this cycle.
@@ -83,7 +83,7 @@ Partial Friend Class BillExecution
             ' The rolled-back count is added on top of the failures already recorded. An empty
             ' total reads as 0 through TryInteger.
             If badBillCount > 0 Then
-                Dim total_failed_accounts_fn As String = m_schHistory.Fn(BillingCycleHistory.Fields.TOTAL_FAILED, False)
+                Dim total_failed_accounts_fn As String = m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Failed, False)
                 Dim val_total_failed_accounts As Integer = ConvHelper.TryInteger(m_drCycleHistory(total_failed_accounts_fn), 0)
                 m_drCycleHistory(total_failed_accounts_fn) = badBillCount + val_total_failed_accounts
                 Me.SaveChanges()
@@ -97,22 +97,22 @@ Partial Friend Class BillExecution
             m_drCycleHistory(m_posPercentComplete) = CSng(currentNum / totalNum * 100.0)
 
             'Update the status by setting partially complete '
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(StatusNum)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(StatusNum)
 
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BILLS_CREATED, False)) = currentNum
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILLS_CREATED, False)) = currentNum
             Me.SaveChanges()
         End Sub
 
         Public Sub FailedBilling(ByVal bacGuid As Guid, ByVal failedOnAccountNumber As String, ByVal errorMessage As String, ByVal technicalDetails As String)
             'Set the status to failed.
-            m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(BillingCycleStatus.Failed)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(BillingCycleStatus.Failed)
             ' The Failed status is saved on its own before the account details, so it is
             ' stored even if the later save or the log entry fails.
             Me.SaveChanges()
 
             'Set the failed account information.
 
-            Dim failed_acct_num_fn As String = m_schHistory.Fn(BillingCycleHistory.Fields.FAILED_ON_ACCT_NUM, False)
+            Dim failed_acct_num_fn As String = m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Failed_On_Account, False)
             ' In VB a Nothing string compares equal to String.Empty. When no account number is
             ' given, an existing value is kept, and "(unknown)" is written only if the column
             ' is still empty.
@@ -152,7 +152,7 @@ Partial Friend Class BillExecution
             If bacGuid = Guid.Empty Then Return
 
             'our history guid
-            Dim historyGuid = GuidHelper.ObjectToGuid(m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.GUID, False)))
+            Dim historyGuid = GuidHelper.ObjectToGuid(m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.GUID, False)))
             ' Without a saved cycle history row there is nothing to link the entry to, so
             ' nothing is logged.
             If historyGuid = Guid.Empty Then Return
@@ -173,8 +173,8 @@ Partial Friend Class BillExecution
             Dim schAccount As New BillingCycleHistoryFailedAccount()
             Dim dtAccount As DataTable = Utility.GetDataTableFromSchema(schAccount, False, False)
             Dim drNewRow = dtAccount.NewRow()
-            drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.BILLING_CYCLE_HISTORY_GUID, False)) = historyGuid
-            drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.BILLING_ACCOUNT_GUID, False)) = bacGuid
+            drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.BillingCycleHistoryGUID, False)) = historyGuid
+            drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.BillingAccountGUID, False)) = bacGuid
             drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.STATUS, False)) = status
             'only log error and logs if we have them
             If errorMessage <> String.Empty Then _
@@ -206,8 +206,8 @@ Partial Friend Class BillExecution
         Public Sub AddBilledHistoryToCycle(ByVal billedHistoryGuid As Guid)
             Dim dtHistory As DataTable = Utility.GetDataTableFromSchema(m_schDetail, False, False)
             Dim drRowForHistory As DataRow = dtHistory.NewRow()
-            drRowForHistory(m_schDetail.Fn(BillingCycleHistoryDetail.Fields.BILLED_HISTORY_GUID, False)) = billedHistoryGuid
-            drRowForHistory(m_schDetail.Fn(BillingCycleHistoryDetail.Fields.BILLING_CYCLE_HISTORY_GUID, False)) = Me.BillingCycleHistoryGuid
+            drRowForHistory(m_schDetail.Fn(BillingCycleHistoryDetail.Fields.BilledHistoryGUID, False)) = billedHistoryGuid
+            drRowForHistory(m_schDetail.Fn(BillingCycleHistoryDetail.Fields.BillingCycleHistoryGUID, False)) = Me.BillingCycleHistoryGuid
             dtHistory.Rows.Add(drRowForHistory)
             Me.myDAO.DoUpdateWithoutDisplay(dtHistory, Nothing)
         End Sub
@@ -215,7 +215,7 @@ Partial Friend Class BillExecution
         Public ReadOnly Property BillingCycleHistoryGuid() As Guid
             Get
                 ' DirectCast throws if the GUID column is still DBNull.
-                Return DirectCast(m_drCycleHistory(m_schHistory.Fn(BillingCycleHistory.Fields.GUID, False)), Guid)
+                Return DirectCast(m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.GUID, False)), Guid)
             End Get
         End Property
 
@@ -343,7 +343,7 @@ Partial Friend Class BillExecution
 
                     Dim tcoModelState As New ModelState("TCOMain.LIST")
 
-                    Dim searchItems As New Search.Group(Search.SearchOperator.AndOp)
+                    Dim searchItems As New Search.Group(Search.SearchOperator.[AND])
                     searchItems.AddItemToSearch(New Search.Item(TCOSubMain.Fields.GUID.ToString, "=", tcoGuidFinal, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 
                     tcoModelState.HashTable.Add("SearchController_SearchGroup", searchItems)
@@ -493,18 +493,18 @@ Partial Friend Class BillExecution
             'WARNING: WE SHOULD NOT BE USING LOW-LEVEL METHODS LIKE THESE IN UPPER LEVEL DAO OPERATIONS.
             '     Among other reasons: this data must be filtered by country filters, vendor filters, security filters etc.
             'Fetch all the stand-alone adjustment records associated with this account.
-            Dim schAdjust As New BillingAccountAdjustment
+            Dim schAdjust As New Schema.BillingAccountAdjustment
             Dim cmdFindRecords As New DAOHelper.DAOCommandBuilder(Me.m_daoHelper)
             cmdFindRecords.AddRawSQLText("SELECT * FROM ")
             cmdFindRecords.AddRawSQLText(schAdjust.TableName)
             cmdFindRecords.AddRawSQLText(" WHERE ")
-            cmdFindRecords.AddSQLExpression(schAdjust.Fn(BillingAccountAdjustment.Fields.BILLING_ACCOUNT_GUID, False), "=", billingAccountGuid, DbType.Guid)
+            cmdFindRecords.AddSQLExpression(schAdjust.Fn(Schema.BillingAccountAdjustment.Fields.BillingAccountGUID, False), "=", billingAccountGuid, DbType.Guid)
             cmdFindRecords.AddRawSQLText(" AND ")
-            cmdFindRecords.AddSQLExpression(schAdjust.Fn(BillingAccountAdjustment.Fields.BILLED_HISTORY_GUID, False), " IS ", DBNull.Value, DbType.Guid)
+            cmdFindRecords.AddSQLExpression(schAdjust.Fn(Schema.BillingAccountAdjustment.Fields.BilledHistoryGUID, False), " IS ", DBNull.Value, DbType.Guid)
             cmdFindRecords.AddRawSQLText(" AND ")
             ' Only adjustments not yet posted to a bill and dated on or before the end of the
             ' bill-to day are selected.
-            cmdFindRecords.AddSQLExpression(schAdjust.Fn(BillingAccountAdjustment.Fields.ADJUSTMENT_DATE, False), "<=", newBillRecord.EndOfDayBillToDate, DbType.Date)
+            cmdFindRecords.AddSQLExpression(schAdjust.Fn(Schema.BillingAccountAdjustment.Fields.ADJUSTMENT_DATE, False), "<=", newBillRecord.EndOfDayBillToDate, DbType.Date)
 
             'Ensure the adjustments table is only returning records for the correct billing account identifier.
             Dim cmdGetAdjustments As DbCommand = cmdFindRecords.BuildDbCommand(True)
@@ -514,8 +514,8 @@ Partial Friend Class BillExecution
             ' With no rows there is nothing to stamp or update.
             If dtAdjusts.Rows.Count = 0 Then Return
 
-            Dim colPostedTo As Integer = dtAdjusts.Columns(schAdjust.Fn(BillingAccountAdjustment.Fields.BILLED_HISTORY_GUID, False)).Ordinal
-            Dim colAdjustmentAmount As Integer = dtAdjusts.Columns(schAdjust.Fn(BillingAccountAdjustment.Fields.ADJUSTMENT_AMOUNT, False)).Ordinal
+            Dim colPostedTo As Integer = dtAdjusts.Columns(schAdjust.Fn(Schema.BillingAccountAdjustment.Fields.BilledHistoryGUID, False)).Ordinal
+            Dim colAdjustmentAmount As Integer = dtAdjusts.Columns(schAdjust.Fn(Schema.BillingAccountAdjustment.Fields.ADJUSTMENT_AMOUNT, False)).Ordinal
             For Each drAdjust As DataRow In dtAdjusts.Rows
                 'Record identifier for future processing.
                 drAdjust(colPostedTo) = newBillRecord.Guid
@@ -538,15 +538,15 @@ Partial Friend Class BillExecution
             'WARNING: WE SHOULD NOT BE USING LOW-LEVEL METHODS LIKE THESE IN UPPER LEVEL DAO OPERATIONS.
             '     Among other reasons: this data must be filtered by country filters, vendor filters, security filters etc.
             'Fetch all the stand-alone payment records associated with this account.
-            Dim schFunding As New BillingAccountFunding
+            Dim schFunding As New Schema.BillingAccountFunding
             Dim cmdFindRecords As New DAOHelper.DAOCommandBuilder(Me.m_daoHelper)
             cmdFindRecords.AddRawSQLText("SELECT * FROM ")
             cmdFindRecords.AddRawSQLText(schFunding.TableName)
             cmdFindRecords.AddRawSQLText(" WHERE ")
-            cmdFindRecords.AddSQLExpression(schFunding.Fn(BillingAccountFunding.Fields.BILLING_ACCOUNT_GUID, False), "=", billingAccountGuid, DbType.Guid)
+            cmdFindRecords.AddSQLExpression(schFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), "=", billingAccountGuid, DbType.Guid)
             cmdFindRecords.AddRawSQLText(" AND ")
             ' Only payments not yet posted to a bill are selected.
-            cmdFindRecords.AddSQLExpression(schFunding.Fn(BillingAccountFunding.Fields.BILLED_HISTORY_GUID, False), " IS ", DBNull.Value, DbType.Guid)
+            cmdFindRecords.AddSQLExpression(schFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, False), " IS ", DBNull.Value, DbType.Guid)
 
             cmdFindRecords.AddRawSQLText(" AND ")
 
@@ -554,7 +554,7 @@ Partial Friend Class BillExecution
             ' the bill-to day are included. A BillToDate at midnight becomes 23:59:59 of that
             ' same day.
             Dim endOfDayBillTo As Date = DateAdd(DateInterval.Second, -1, DateAdd(DateInterval.Day, 1, newBillRecord.BillToDate))
-            cmdFindRecords.AddSQLExpression(schFunding.Fn(BillingAccountFunding.Fields.FUNDING_RECEIVED_DATE, False), "<=", endOfDayBillTo, DbType.Date)
+            cmdFindRecords.AddSQLExpression(schFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, False), "<=", endOfDayBillTo, DbType.Date)
 
             'Ensure the payments table is only returning records for the correct billing account identifier.
             Dim cmdGetPayments As DbCommand = cmdFindRecords.BuildDbCommand(True)
@@ -563,8 +563,8 @@ Partial Friend Class BillExecution
             Dim dtPayments As DataTable = Me.m_daoHelper.FillDataTable(cmdGetPayments, schFunding.TableName, True, False)
             If dtPayments.Rows.Count = 0 Then Return
 
-            Dim columnPosPostedTo As Integer = dtPayments.Columns(schFunding.Fn(BillingAccountFunding.Fields.BILLED_HISTORY_GUID, False)).Ordinal
-            Dim columnPosPaymentAmount As Integer = dtPayments.Columns(schFunding.Fn(BillingAccountFunding.Fields.FUNDING_AMOUNT, False)).Ordinal
+            Dim columnPosPostedTo As Integer = dtPayments.Columns(schFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, False)).Ordinal
+            Dim columnPosPaymentAmount As Integer = dtPayments.Columns(schFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, False)).Ordinal
             For Each drPayment As DataRow In dtPayments.Rows
                 'Record identifier for future processing.
                 drPayment(columnPosPostedTo) = newBillRecord.Guid
@@ -604,7 +604,7 @@ Partial Friend Class BillExecution
             cmd.AddRawSQLText("SELECT TOP 1 * FROM ")
             cmd.AddRawSQLText(schHistory.TableName)
             cmd.AddRawSQLText(" WHERE ")
-            cmd.AddSQLExpression(schHistory.Fn(BilledHistory.Fields.BILLING_ACCOUNT_GUID, False), "=", accountGuid, DbType.Guid)
+            cmd.AddSQLExpression(schHistory.Fn(BilledHistory.Fields.BillingAccountGUID, False), "=", accountGuid, DbType.Guid)
             cmd.AddRawSQLText(" ORDER BY ")
             cmd.AddRawSQLText(schHistory.Fn(BilledHistory.Fields.BILL_TO_DATE, False))
             cmd.AddRawSQLText(" DESC")

@@ -201,14 +201,14 @@ Partial Friend Class BillExecution
                 ' and the Select Case in ExportNumberCircuitSummaryToXLSX accepts both spellings.
                 If accountType = Schema.BillingAccount.Account_Type.NATO Then
 
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_OT_Cost), "[Total Non-Reimbursable One Time Charges]"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Recur_Cost), "[Total Non-Reimbursable Recurring Charges]"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Call_Cost), "[Total Non-Reimbursable Call Charges]"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_One_Time_Charges), "[Total Non-Reimbursable One Time Charges]"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Recurring_Charges), "[Total Non-Reimbursable Recurring Charges]"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Call_Charges), "[Total Non-Reimbursable Call Charges]"))
 
                 Else
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_OT_Cost), "[Total Reimbursable One Time Charges]"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Recur_Cost), "[Total Reimbursable Recurring Charges]"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Call_Cost), "[Total Reimbursable Call Charges]"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_One_Time_Charges), "[Total Reimbursable One Time Charges]"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Recurring_Charges), "[Total Reimbursable Recurring Charges]"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Call_Charges), "[Total Reimbursable Call Charges]"))
 
                 End If
 
@@ -220,14 +220,14 @@ Partial Friend Class BillExecution
 
                 If accountType = Schema.BillingAccount.Account_Type.NATO Then
 
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_OT_Cost), "Total Non-Reimbursable One Time Charges"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Recur_Cost), "Total Non-Reimbursable Recurring Charges"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Call_Cost), "Total Non-Reimbursable Call Charges"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_One_Time_Charges), "Total Non-Reimbursable One Time Charges"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Recurring_Charges), "Total Non-Reimbursable Recurring Charges"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Call_Charges), "Total Non-Reimbursable Call Charges"))
 
                 Else
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_OT_Cost), "Total Reimbursable One Time Charges"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Recur_Cost), "Total Reimbursable Recurring Charges"))
-                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.NR_Call_Cost), "Total Reimbursable Call Charges"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_One_Time_Charges), "Total Reimbursable One Time Charges"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Recurring_Charges), "Total Reimbursable Recurring Charges"))
+                    lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Call_Charges), "Total Reimbursable Call Charges"))
 
                 End If
 
@@ -253,7 +253,7 @@ Partial Friend Class BillExecution
             cmdBuilder.AddWhereClause()
 
             ' Restricts the view to the current bill, passing its GUID as a typed Guid parameter.
-            cmdBuilder.AddSQLExpression(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Billed_History_GUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
+            cmdBuilder.AddSQLExpression(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
 
             Return cmdBuilder.BuildDbCommand()
 

@@ -59,7 +59,7 @@ Friend Partial Class BillExecution
             If pageCount > 0 AndAlso IsDataTableWithRows(dtOverlay) Then
                 ' One schema instance is shared by every OverlayRecord and PerformOverlay call
                 ' in this loop.
-                Dim schOverlay As New BillOverlay()
+                Dim schOverlay As New Schema.BillOverlay()
                 For Each drOverlay As DataRow In dtOverlay.Rows
                     Dim overlayHelper As New OverlayRecord(drOverlay, schOverlay)
 
@@ -84,7 +84,7 @@ Friend Partial Class BillExecution
         ''' with an empty GUID.
         ''' </summary>
         Private Function GetBillingAddressOverlay() As OverlayRecord
-            Dim schOverlay As New BillOverlay
+            Dim schOverlay As New Schema.BillOverlay
 
             'Get the overlay
             Dim searchGrp As New Search.Group(Search.SearchOperator.AND)
@@ -121,13 +121,13 @@ Friend Partial Class BillExecution
         ''' Overlays marked for all pages, used as headers repeated on every page.
         ''' </summary>
         Private Function GetHeaderOverlays() As DataTable
-            Dim schOverlay As New BillOverlay
+            Dim schOverlay As New Schema.BillOverlay
             Dim searchItem As Search.Item = GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.AllPages, schOverlay)
             Return m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, searchItem, True, Nothing, 0, "*", Nothing, False)
         End Function
 
         Private Function GetAllOverlays() As DataTable
-            Dim schOverlay As New BillOverlay
+            Dim schOverlay As New Schema.BillOverlay
             Return m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, True, Nothing, 0, "*", Nothing, False)
         End Function
 
@@ -136,7 +136,7 @@ Friend Partial Class BillExecution
         ''' GetFirstSectionOverlays and GetHeaderOverlays fetch them.
         ''' </summary>
         Private Function GetPageOverlays() As DataTable
-            Dim schOverlay As New BillOverlay
+            Dim schOverlay As New Schema.BillOverlay
 
             Dim searchGrp As New Search.Group(Search.SearchOperator.OR)
             searchGrp.AddItemToSearch(GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.EndPage, schOverlay))
@@ -149,23 +149,23 @@ Friend Partial Class BillExecution
         End Function
 
         Private Function GetFirstSectionOverlays() As DataTable
-            Dim schOverlay As New BillOverlay
+            Dim schOverlay As New Schema.BillOverlay
 
             'Get the overlay
             Dim sItem As Search.Item = GetOverlayPageSearchItem(Schema.BillOverlay.PageRange.First, schOverlay)
             Return m_daoBaseClass.DoSelectWithoutDisplay(schOverlay.TableName, sItem, True, Nothing, 0, "*", Nothing, False)
         End Function
 
-        Private Function GetOverlayPageSearchItem(ByVal overlayPageRange As Schema.BillOverlay.PageRange, ByVal schOverlay As BillOverlay) As Search.Item
+        Private Function GetOverlayPageSearchItem(ByVal overlayPageRange As Schema.BillOverlay.PageRange, ByVal schOverlay As Schema.BillOverlay) As Search.Item
             ' The page range is compared as a byte, while the element type below is compared
             ' as Int16.
-            Dim sItem As New Search.Item(schOverlay.Fn(BillOverlay.Fields.PageRange, False), "=", overlayPageRange, DbType.Byte, "", Search.SimpleSqlFunctionType.None)
+            Dim sItem As New Search.Item(schOverlay.Fn(Schema.BillOverlay.Fields.Page_Range, False), "=", overlayPageRange, DbType.Byte, "", Search.SimpleSqlFunctionType.None)
 
             Return sItem
         End Function
 
-        Private Function GetOverlayElementSearchItem(ByVal elementType As Schema.BillOverlay.ElementType, ByVal schOverlay As BillOverlay) As Search.Item
-            Dim sItem As New Search.Item(schOverlay.Fn(BillOverlay.Fields.Element, False), "=", elementType, DbType.Int16, "", Search.SimpleSqlFunctionType.None)
+        Private Function GetOverlayElementSearchItem(ByVal elementType As Schema.BillOverlay.ElementType, ByVal schOverlay As Schema.BillOverlay) As Search.Item
+            Dim sItem As New Search.Item(schOverlay.Fn(Schema.BillOverlay.Fields.Element, False), "=", elementType, DbType.Int16, "", Search.SimpleSqlFunctionType.None)
 
             Return sItem
         End Function
@@ -262,11 +262,11 @@ Friend Partial Class BillExecution
 
                 Dim myDAO As New DAOHelper(Nothing, Nothing, Nothing)
 
-                Dim schBAC As New BillingAccount
+                Dim schBAC As New Schema.BillingAccount
 
                 ' Reads the address GUID from the billing account's AddressIDFK column.
-                Dim myaddressGuid As Guid = ObjectToGuid(Me.m_daoBaseClass.ExecuteScalarByRecord(myDAO, BillingAccount.TblName,
-                                                       BillingAccount.Fields.AddressIDFK.ToString, m_helpBillRecord.Values.BillingAccountGUID, "GUID", False))
+                Dim myaddressGuid As Guid = ObjectToGuid(Me.m_daoBaseClass.ExecuteScalarByRecord(myDAO, Schema.BillingAccount.TblName,
+                                                       Schema.BillingAccount.Fields.AddressIDFK.ToString, m_helpBillRecord.Values.BillingAccountGUID, "GUID", False))
 
                 ' An empty GUID, which equals Nothing, means no address is linked to the
                 ' account.

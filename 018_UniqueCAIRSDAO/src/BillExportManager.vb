@@ -34,9 +34,9 @@ Partial Class BillExecution
             Dim sfieldBilledDialledNumber As String
 
             Dim mySchemaCall As New Common.Schema.CallRecord
-            sfieldCallBillingResource = mySchemaCall.Fn(CallRecord.Fields.BillingResource)
-            sfieldCallChargeOrigen = mySchemaCall.Fn(CallRecord.Fields.CallChargeOrigin)
-            sfieldBilledDialledNumber = mySchemaCall.Fn(CallRecord.Fields.BilledDialledNumber)
+            sfieldCallBillingResource = mySchemaCall.Fn(Schema.CallRecord.Fields.BillingResource)
+            sfieldCallChargeOrigen = mySchemaCall.Fn(Schema.CallRecord.Fields.CallChargeOrigin)
+            sfieldBilledDialledNumber = mySchemaCall.Fn(Schema.CallRecord.Fields.BilledDialledNumber)
 
             Return GetReportData__ByListActionKey("ActiveCalls.LIST.ByBilledHistory", "Calls", mySchemaCall.TableName, sfieldCallBillingResource, sfieldCallChargeOrigen, sfieldBilledDialledNumber)
         End Function
@@ -58,7 +58,7 @@ Partial Class BillExecution
                 ' Only the first row of the first table is read, and its Setting_Type value
                 ' goes through CBool. No row, a null, a non-boolean value or any failed
                 ' request all end in the Catch and yield False.
-                Return CBool(data.Tables(0).Rows.Item(0)(SystemSettings.Fields.Setting_Type.ToString))
+                Return CBool(data.Tables(0).Rows.Item(0)(Schema.SystemSettings.Fields.Setting_Type.ToString))
             Catch ex As Exception
                 Return False
             End Try
@@ -79,9 +79,9 @@ Partial Class BillExecution
                 Dim mySchema As New Unique.CAIRS.Common.Schema.BillingAccountExcludeCallTypes
                 Dim myCallType As New Unique.CAIRS.Common.Schema.UCE_CallTypes
 
-                Dim sFieldBillingAccountGUID = mySchema.Fn(BillingAccountExcludeCallTypes.Fields.BillingAccountGUID)
-                Dim sFieldExclude = mySchema.Fn(BillingAccountExcludeCallTypes.Fields.ExcludeFromBill)
-                Dim sFieldCallTypeName = myCallType.Fn(UCE_CallTypes.Fields.CallType)
+                Dim sFieldBillingAccountGUID = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID)
+                Dim sFieldExclude = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.Exclude_From_Bill)
+                Dim sFieldCallTypeName = myCallType.Fn(Schema.UCE_CallTypes.Fields.CallType)
 
                 myBuilder.AddRawSQLText("SELECT ")
                 myBuilder.AddRawSQLText(sFieldBillingAccountGUID)
@@ -92,18 +92,18 @@ Partial Class BillExecution
 
                 myBuilder.AddRawSQLText(" FROM ")
                 myBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(mySchema.TableName,
-                                                            mySchema.Fn(BillingAccountExcludeCallTypes.Fields.CallTypesGUID),
+                                                            mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.CallTypeGUID),
                                                             myCallType.TableName,
-                                                            myCallType.Fn(UCE_CallTypes.Fields.GUID)))
+                                                            myCallType.Fn(Schema.UCE_CallTypes.Fields.GUID)))
 
                 myBuilder.AddRawSQLText(" WHERE ")
-                myBuilder.AddSQLExpression(mySchema.Fn(BillingAccountExcludeCallTypes.Fields.BillingAccountGUID, True),
+                myBuilder.AddSQLExpression(mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID, True),
                                            "=",
                                            billingAccountGUID,
                                            DbType.Guid)
 
                 myBuilder.AddRawSQLText(" AND ")
-                myBuilder.AddSQLExpression(mySchema.Fn(BillingAccountExcludeCallTypes.Fields.ExcludeFromBill, True),
+                myBuilder.AddSQLExpression(mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.Exclude_From_Bill, True),
                                            "=",
                                            True,
                                            DbType.Boolean)
@@ -129,9 +129,9 @@ Partial Class BillExecution
                 Dim mySchema As New Unique.CAIRS.Common.Schema.BillingAccountExcludeCallTypes
                 Dim myCallType As New Unique.CAIRS.Common.Schema.UCE_CallTypes
 
-                Dim sFieldBillingAccountGUID = mySchema.Fn(BillingAccountExcludeCallTypes.Fields.BillingAccountGUID)
-                Dim sFieldReimburse = mySchema.Fn(BillingAccountExcludeCallTypes.Fields.ExcludeFromBill)
-                Dim sFieldCallTypeName = myCallType.Fn(UCE_CallTypes.Fields.CallType)
+                Dim sFieldBillingAccountGUID = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID)
+                Dim sFieldReimburse = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.Exclude_From_Bill)
+                Dim sFieldCallTypeName = myCallType.Fn(Schema.UCE_CallTypes.Fields.CallType)
 
                 myBuilder.AddRawSQLText("SELECT ")
                 myBuilder.AddRawSQLText(sFieldBillingAccountGUID)
@@ -142,18 +142,18 @@ Partial Class BillExecution
 
                 myBuilder.AddRawSQLText(" FROM ")
                 myBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(mySchema.TableName,
-                                                            mySchema.Fn(BillingAccountExcludeCallTypes.Fields.CallTypesGUID),
+                                                            mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.CallTypeGUID),
                                                             myCallType.TableName,
-                                                            myCallType.Fn(UCE_CallTypes.Fields.GUID)))
+                                                            myCallType.Fn(Schema.UCE_CallTypes.Fields.GUID)))
 
                 myBuilder.AddRawSQLText(" WHERE ")
-                myBuilder.AddSQLExpression(mySchema.Fn(BillingAccountExcludeCallTypes.Fields.BillingAccountGUID, True),
+                myBuilder.AddSQLExpression(mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID, True),
                                            "=",
                                            billingAccountGUID,
                                            DbType.Guid)
 
                 myBuilder.AddRawSQLText(" AND ")
-                myBuilder.AddSQLExpression(mySchema.Fn(BillingAccountExcludeCallTypes.Fields.ExcludeFromBill, True),
+                myBuilder.AddSQLExpression(mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.Exclude_From_Bill, True),
                                            "=",
                                            True,
                                            DbType.Boolean)
@@ -341,12 +341,12 @@ Partial Class BillExecution
         ''' names.
         ''' </summary>
         Private Function ExportBillSummaryToXLSX_GetFieldList(forSQL As Boolean, accountType As Schema.BillingAccount.Account_Type) As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
-            Dim mySchemaBillingAcount As New BillingAccount
+            Dim mySchemaBillingAcount As New Schema.BillingAccount
             Dim mySchemaBilledHistory As New Schema.BilledHistory
             Dim myFieldHelper As New Schema.View.BillingFieldHelper
             Dim result As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
 
-            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBillingAcount.Fn(BillingAccount.Fields.Account_Number, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBillingAcount.Fn(Schema.BillingAccount.Fields.Account_Number, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.BillingDate, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.DateDue, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill, True)))
@@ -358,21 +358,21 @@ Partial Class BillExecution
                 If accountType = Schema.BillingAccount.Account_Type.Enterprise Then
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[One-Time Charge]"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Recurring Charge]"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "[Call Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "[Call Charge]"))
                 Else
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[Reimbursable One-Time Charge]"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Reimbursable Recurring Charge]"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "[Reimbursable Call Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "[Reimbursable Call Charge]"))
                 End If
             Else
                 If accountType = Schema.BillingAccount.Account_Type.Enterprise Then
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "One-Time Charge"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Recurring Charge"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "Call Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "Call Charge"))
                 Else
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "Reimbursable One-Time Charge"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Reimbursable Recurring Charge"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.CallChargesThisBill, True), "Reimbursable Call Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "Reimbursable Call Charge"))
                 End If
             End If
 
@@ -419,7 +419,7 @@ Partial Class BillExecution
         Private Function ExportBillSummaryToXLSX_GetDBCommand(daoManager As CoreBase.Root.DAOCore.IDAOManager, lstSelect As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)) As DbCommand
             Dim result As DbCommand
             Dim myBuilder As CoreBase.Root.DAOCore.ICommandBuilder
-            Dim mySchemaBillingAcount As New BillingAccount
+            Dim mySchemaBillingAcount As New Schema.BillingAccount
             Dim mySchemaBilledHistory As New Schema.BilledHistory
 
             myBuilder = daoManager.CreateCommandBuilder
@@ -428,11 +428,11 @@ Partial Class BillExecution
             myBuilder.AddInnerJoin(mySchemaBilledHistory.TableName,
                                    mySchemaBilledHistory.Fn(BilledHistory.Fields.BillingAccountGUID),
                                    mySchemaBillingAcount.TableName,
-                                   mySchemaBillingAcount.Fn(BillingAccount.Fields.GUID))
+                                   mySchemaBillingAcount.Fn(Schema.BillingAccount.Fields.GUID))
             myBuilder.AddWhereClause()
             ' The BilledHistoryGUID is passed as a Guid parameter through the builder rather
             ' than written into the SQL text.
-            myBuilder.AddSQLExpression(mySchemaBilledHistory.Fn(BilledHistory.Fields.BilledHistoryGUID, True),
+            myBuilder.AddSQLExpression(mySchemaBilledHistory.Fn(BilledHistory.Fields.GUID, True),
                                     "=",
                                     Me.m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
 

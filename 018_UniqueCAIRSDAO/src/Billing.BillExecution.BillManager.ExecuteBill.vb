@@ -36,7 +36,7 @@ Partial Friend Class BillExecution
             If Not lstRecurring.Any() Then Return
             Dim isReimbursable As Boolean
             Dim swTotal As Stopwatch = Stopwatch.StartNew()
-            LogUpdateMessage("Started billing recurring items.", ServiceManagerLogging.NotificationLevel.Information)
+            LogUpdateMessage("Started billing recurring items.", ServiceManagerLogging.NotificationLevel.Standard)
             For Each itemHist As DTO.View.EquipmentServiceBilledRecurringHistory.DTOBasic In lstRecurring
                 Dim swSingle As Stopwatch = Stopwatch.StartNew()
                 'If the recurring item does not pass all the billing criteria, then skip it
@@ -110,10 +110,10 @@ Partial Friend Class BillExecution
 
                 ExecuteBill__RecurringCharges_BillSingleItem(newBillRecord, accountReader, accountGuid, cnxBillItem, chargeValues, orgGuid, siteGuid, isReimbursable, typeOfService)
                 swSingle.Stop()
-                LogUpdateMessage(String.Format("Finished single recurring record in {0} minutes.", swSingle.Elapsed.TotalMinutes), ServiceManagerLogging.NotificationLevel.Verbose)
+                LogUpdateMessage(String.Format("Finished single recurring record in {0} minutes.", swSingle.Elapsed.TotalMinutes), ServiceManagerLogging.NotificationLevel.Diagnostic)
             Next
             swTotal.Stop()
-            LogUpdateMessage(String.Format("Finished billing reucurring in {0} minutes.", swTotal.Elapsed.TotalMinutes), ServiceManagerLogging.NotificationLevel.Information)
+            LogUpdateMessage(String.Format("Finished billing reucurring in {0} minutes.", swTotal.Elapsed.TotalMinutes), ServiceManagerLogging.NotificationLevel.Standard)
         End Sub
 
         Private Sub ExecuteBill__RecurringCharges_BillSingleItem(ByVal newBillRecord As BillHistoryRecord, ByVal accountReader As BillAccountReader,

@@ -41,7 +41,7 @@ Public Class BillingAccountAdjustment
 		Dim schRecord As New Common.Schema.BillingAccountAdjustment
 		With returnDS.Tables(0)
 			' The adjustment amount column must be in the list for the money format to be applied.
-			Common.Display.Properties.ColumnDataFormat(.Columns(schRecord.Fn(schRecord.AdjustmentAmount, False))) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.Currency
+			Common.Display.Properties.ColumnDataFormat(.Columns(schRecord.Fn(Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Amount, False))) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.Currency
 		End With
 
 	End Sub

@@ -102,8 +102,8 @@ Public Class BillingAccountFunding
     Dim dsFunding As DataSet = p_modelState.HashTable.Item("DataSet"), atPayOffs As DataTable = dsFunding.Tables.Item(dfSchema.TableName)
 
     For Each dr As DataRow In atPayOffs.Rows
-      If GuidHelper.IsGuidValueEmpty(dr.Item(dfSchema.Fn(Schema.BillingAccountFunding.Fields.CreatedByGUID))) Then
-        dr.Item(dfSchema.Fn(Schema.BillingAccountFunding.Fields.CreatedByGUID)) = m_UserPrivs.UserGUID
+      If GuidHelper.IsGuidValueEmpty(dr.Item(dfSchema.Fn(Schema.BillingAccountFunding.Fields.UserGuid))) Then
+        dr.Item(dfSchema.Fn(Schema.BillingAccountFunding.Fields.UserGuid)) = m_UserPrivs.UserGUID
       End If
     Next
 
@@ -313,7 +313,7 @@ Public Class BillingAccountFunding
       End If
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingName)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.OfferingName))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.CreatedByGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.CreatedByGUID))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.UserGuid)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.UserGuid))
     End With
     dt.Rows.Add(row)
 
@@ -349,10 +349,10 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBillingAccount.Fn(Schema.BillingAccount.Fields.BillingAccountGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBilledHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccount.Fn(Schema.BillingAccount.Fields.BillingAccountGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, True))
     cmdBuilder.AddRawSQLText(" WHERE ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
@@ -430,10 +430,10 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBillingAccount.Fn(Schema.BillingAccount.Fields.BillingAccountGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBilledHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" WHERE ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
@@ -643,10 +643,10 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBillingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBillingAccount.Fn(Schema.BillingAccount.Fields.BillingAccountGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & schBilledHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" WHERE ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")

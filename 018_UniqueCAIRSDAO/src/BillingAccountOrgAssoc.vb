@@ -14,7 +14,7 @@ Public Class BillingAccountOrgAssoc
 
     Private Shared Function GetSettings() As DAOBase.DAOBaseHelper
         Dim settings As New DAOBase.DAOBaseHelper(New Common.Actions.BillingAccountOrgAssoc, "Billing Account Organization")
-        settings.PrimarySortField = Schema.BillingAccountOrgAssoc.Fields.BillAcctID.ToString
+        settings.PrimarySortField = Schema.BillingAccountOrgAssoc.Fields.BillingAccountGUID.ToString
         settings.SourceSchema = New Schema.BillingAccountOrgAssoc
         settings.Displays.InsertUpdate = "BillingAccountOrgAssoc.InsertUpdate"
         Return settings

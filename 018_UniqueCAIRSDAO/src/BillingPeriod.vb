@@ -76,20 +76,20 @@ Public Class BillingPeriod
     End Sub
 
     Private Sub SetDisplayDataAndTime(dt As DataTable, schemaRef As View.BillingPeriodMenuListView)
-        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.View.BillingPeriodMenuListView.Fields.Start_Date))
-        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.View.BillingPeriodMenuListView.Fields.End_Date))
+        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.View.BillingPeriodMenuListView.Fields.Billing_Start_Date))
+        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.View.BillingPeriodMenuListView.Fields.Billing_End_Date))
     End Sub
 
     Private Sub SetDisplayDataAndTime(dt As DataTable, schemaRef As Common.Schema.BillingPeriod)
-        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.BillingPeriod.Fields.Start_Date))
-        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.BillingPeriod.Fields.End_Date))
+        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.BillingPeriod.Fields.Billing_Start_Date))
+        SetDisplayDataAndTime(dt, schemaRef.Fn(CAIRS.Common.Schema.BillingPeriod.Fields.Billing_End_Date))
     End Sub
 
     ''' <summary>
     ''' fn must name a column of dt. The value is formatted as a date-time for display.
     ''' </summary>
     Private Sub SetDisplayDataAndTime(dt As DataTable, fn As String)
-        dt.Columns(fn).SetColumnDataFormat(CoreBase.Binding.ADONet.Properties.DataFormat.Datetime)
+        dt.Columns(fn).SetColumnDataFormat(CoreBase.Binding.ADONet.Properties.DataFormat.DateAndTime)
     End Sub
 
     Private Function InitBillingPeriodSelectionHelper() As BillingPeriodSelectionHelper

@@ -204,16 +204,16 @@ Public Class BillingReportTemplate
                     If Not hasSet Then
                         Select Case dCol.ColumnName
 
-                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.OneTimeCharge, False)
+                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Total_OneTime_Charge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
-                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.RecurringCharge, False)
+                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Total_Recurring_Charge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
                             Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Payment, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
-                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.CallCharge, False)
+                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Total_Call_Charge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
                             Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.OtherCharge, False)
@@ -231,10 +231,10 @@ Public Class BillingReportTemplate
                             Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.OneTimeMissionCharge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
-                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.RecurringMissionCharge, False)
+                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
-                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.CallMissionCharge, False)
+                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Mission_Funded_Call_Charge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
                             Case m_reportHelper.ReportField.FnMissionFundedTotal
@@ -320,13 +320,13 @@ Public Class BillingReportTemplate
             End If
             Dim reportSummary As New Helpers.Billing.BaseReportSummary(m_reportHelper.GetSummarySchema)
 
-            Dim fnCharge As String = m_schBill.Fn(BilledHistory.Fields.CallCharge, False)
+            Dim fnCharge As String = m_schBill.Fn(BilledHistory.Fields.Total_Call_Charge, False)
             reportSummary.AddSummaryRow(m_drTotalCost, fnCharge, TableBase.BaseReportSummary.RowType.Detail, True)
             reportSummary.UpdateSummaryTotalCount(m_drTotalCount, fnCharge)
             reportSummary.UpdateSummaryTotalMinutes(m_drTotalMinutes, fnCharge)
 
-            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.RecurringCharge, False), TableBase.BaseReportSummary.RowType.Detail, True)
-            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.OneTimeCharge, False), TableBase.BaseReportSummary.RowType.Detail, True)
+            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.Total_Recurring_Charge, False), TableBase.BaseReportSummary.RowType.Detail, True)
+            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.Total_OneTime_Charge, False), TableBase.BaseReportSummary.RowType.Detail, True)
             reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.OtherCharge, False), TableBase.BaseReportSummary.RowType.Detail, True)
 
             reportSummary.AddSummaryRow(m_drTotalCost, m_reportHelper.ReportField.FnTotalCharge, TableBase.BaseReportSummary.RowType.Total, True)
@@ -343,7 +343,7 @@ Public Class BillingReportTemplate
 
             reportSummary.AddSummaryRow("Total Accounts", m_totalAccounts, TableBase.BaseReportSummary.RowType.Detail)
 
-            Dim fnAccountNumber As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.AccountNumber, False)
+            Dim fnAccountNumber As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.Account_Number, False)
 
             reportSummary.AddSummaryRow(m_drAvgCostStatement, m_reportHelper.ReportField.FnTotalCharge, fnAccountNumber, TableBase.BaseReportSummary.RowType.Detail, True)
             reportSummary.AddSummaryRow(m_drAvgCostAccount, m_reportHelper.ReportField.FnTotalCharge, fnAccountNumber, TableBase.BaseReportSummary.RowType.Detail, True)
@@ -444,9 +444,9 @@ Public Class BillingReportTemplate
             'Sort appropriately
             Dim dtFinal As New DataTable
             Dim newBillHelper As New History(m_schBill, dtResults)
-            Dim dcOneTime As DataColumn = dtResults.Columns(m_schBill.Fn(BilledHistory.Fields.OneTimeCharge, False))
-            Dim dcRecurring As DataColumn = dtResults.Columns(m_schBill.Fn(BilledHistory.Fields.RecurringCharge, False))
-            Dim dcCall As DataColumn = dtResults.Columns(m_schBill.Fn(BilledHistory.Fields.CallCharge, False))
+            Dim dcOneTime As DataColumn = dtResults.Columns(m_schBill.Fn(BilledHistory.Fields.Total_OneTime_Charge, False))
+            Dim dcRecurring As DataColumn = dtResults.Columns(m_schBill.Fn(BilledHistory.Fields.Total_Recurring_Charge, False))
+            Dim dcCall As DataColumn = dtResults.Columns(m_schBill.Fn(BilledHistory.Fields.Total_Call_Charge, False))
             ' Columns are copied in their original order, with two exceptions. The call-type
             ' columns are placed just before the Call Charge column. The vendor columns are
             ' placed just before whichever of One-Time or Recurring Charge comes first.
@@ -557,7 +557,7 @@ Public Class BillingReportTemplate
         End Function
 
         Private Sub CreateTotalAndAverageRows(dtResult As DataTable)
-            Dim fnAccountNumber As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.AccountNumber, False)
+            Dim fnAccountNumber As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.Account_Number, False)
 
             Me.CreateTotalAndAverageRows_DoCreate(dtResult, fnAccountNumber)
 
@@ -732,14 +732,14 @@ Public Class BillingReportTemplate
 
         Private Sub UpdateCaptionsFromNonMission(dtResult As DataTable)
             If m_Unofficial Then
-                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.OneTimeCharge.ToString, "One-Time Charge")
-                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.RecurringCharge.ToString, "Recurring Charge")
-                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.CallCharge.ToString, "Call Charge")
+                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.Total_OneTime_Charge.ToString, "One-Time Charge")
+                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.Total_Recurring_Charge.ToString, "Recurring Charge")
+                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Call Charge")
 
             Else
-                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.OneTimeCharge.ToString, "Reimbursable One-Time Charge")
-                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.RecurringCharge.ToString, "Reimbursable Recurring Charge")
-                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.CallCharge.ToString, "Reimbursable Call Charge")
+                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.Total_OneTime_Charge.ToString, "Reimbursable One-Time Charge")
+                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.Total_Recurring_Charge.ToString, "Reimbursable Recurring Charge")
+                SetColumnCaptionIfColumnExists(dtResult, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Reimbursable Call Charge")
                 SetColumnCaptionIfColumnExists(dtResult, m_reportHelper.ReportField.FnTotalCharge, "Grand Total")
             End If
 
@@ -750,7 +750,7 @@ Public Class BillingReportTemplate
             ' the call data has no such column, a warning is added and the organization is
             ' applied only through the account list. An empty organization guid means no
             ' direct filter.
-            If m_reportHelper.OrganizationLimitScope = Common.Schema.BillingReportTemplate.OrgLimitScope.LimitToOrgOnly Then
+            If m_reportHelper.OrganizationLimitScope = DTO.Table.BillingReportTemplate.OrgLimitScope.LimitToOrgOnly Then
                 If m_callHelper.HasOrgGuid = False Then
                     AddWarningToModelState(m_generateHelper.ReportModelState, "Note: Organization cannot be filtered to this level for this report type because organization is not included in this report.  Organization filter was applied only at the account level.")
                     Return False
@@ -783,7 +783,7 @@ Public Class BillingReportTemplate
         End Sub
 
         Private Sub InitializeCallTypeInfo_AfterResultsInit(dtResult As DataTable)
-            m_dcTotalCallCharge = dtResult.Columns(m_schBill.Fn(BilledHistory.Fields.CallCharge, False))
+            m_dcTotalCallCharge = dtResult.Columns(m_schBill.Fn(BilledHistory.Fields.Total_Call_Charge, False))
 
             ' The Call Charge column is always the first entry of the call-type list. The
             ' total rows use it to carry the overall call count and minutes, the averages are
@@ -871,7 +871,7 @@ Public Class BillingReportTemplate
             Dim andGroup As Group = GetAccountSearch()
 
             'Sorting and Distinct Accounts by Account Number
-            Dim fn As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.AccountNumber, False)
+            Dim fn As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.Account_Number, False)
 
             ' DISTINCT on guid and account number, ordered by account number, makes each
             ' account appear once even when the view has several rows for it. Reports
@@ -933,10 +933,10 @@ Public Class BillingReportTemplate
             End If
 
             ' Both means no funding condition is added.
-            If m_reportHelper.MissionFunded <> Schema.BillingReportTemplate.YesNoBoth.Both Then
-                Dim bIsMissionFunded As Boolean = (m_reportHelper.MissionFunded = Schema.BillingReportTemplate.YesNoBoth.Yes)
+            If m_reportHelper.MissionFunded <> DTO.Table.BillingReportTemplate.YesNoBoth.Both Then
+                Dim bIsMissionFunded As Boolean = (m_reportHelper.MissionFunded = DTO.Table.BillingReportTemplate.YesNoBoth.Yes)
 
-                andGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.MissionFunded, False),
+                andGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.Mission_Funded, False),
                                                                           "=", bIsMissionFunded, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
             End If
@@ -971,7 +971,7 @@ Public Class BillingReportTemplate
             End If
 
             If m_UserPrivs.IsLimitedByOrg Then
-                defaultSearchGroupSub_Or.AddGroupToSearch(m_UserPrivs.LimitByOrgAddSearch(m_schAccount.ViewName, m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.OrganizationGUID, False)))
+                defaultSearchGroupSub_Or.AddGroupToSearch(m_UserPrivs.LimitByOrgAddSearch(m_schAccount.ViewName, m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.OrgGUID, False)))
             End If
 
             If m_UserPrivs.IsLimitedByAccount Then
@@ -1093,7 +1093,7 @@ Public Class BillingReportTemplate
 
         Private Function GetBillRecord_GetTable(billSearch As Group) As DataTable
             Dim fnGuid As String = m_schBill.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False)
-            Dim fnBilledHistoryGuid As String = m_schBill.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID, False)
+            Dim fnBilledHistoryGuid As String = m_schBill.Fn(Schema.BilledHistory.Fields.GUID, False)
 
             Dim orderBy = String.Empty
             ' Only the statement key and the account key are read here. The amounts come from
@@ -1153,7 +1153,7 @@ Public Class BillingReportTemplate
             ' A single statement guid overrides the period search. The date range, fiscal year
             ' and zero-cost conditions are not added.
             If m_reportHelper.BilledHistoryGUID <> Guid.Empty Then
-                dateSearch.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.BilledHistoryGUID, True),
+                dateSearch.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.GUID, True),
                                                                             "=", "BilledHistoryGUIDParameter", m_reportHelper.BilledHistoryGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
                 Return dateSearch
             End If
@@ -1170,7 +1170,7 @@ Public Class BillingReportTemplate
             Dim mmrFiscalYear As String = m_reportHelper.FiscalYear.Trim()
             ' A blank fiscal year adds no condition.
             If mmrFiscalYear <> String.Empty Then
-                dateSearch.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.FiscalYear, False), "=", mmrFiscalYear, DbType.String, "", SimpleSqlFunctionType.None))
+                dateSearch.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.Fiscal_Year, False), "=", mmrFiscalYear, DbType.String, "", SimpleSqlFunctionType.None))
             End If
 
             If m_reportHelper.ExcludeZeroCost Then
@@ -1186,9 +1186,9 @@ Public Class BillingReportTemplate
             ' A statement is kept when any one of the four charges is non-zero. All four must
             ' be zero for it to be dropped.
             Dim searchGroup As New Group(SearchOperator.[Or])
-            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeCharge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
-            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.RecurringCharge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
-            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.CallCharge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
+            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.Total_OneTime_Charge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
+            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.Total_Recurring_Charge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
+            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.Total_Call_Charge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
             searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schBill.Fn(Schema.BilledHistory.Fields.OtherCharge, False), "<>", 0, DbType.Decimal, "", SimpleSqlFunctionType.None))
 
             Return searchGroup
@@ -1493,14 +1493,14 @@ Public Class BillingReportTemplate
 
         Protected Overrides Function GetBillTotal_GetTable_BuildFieldList() As String
             Dim fnGuid As String = m_schBill.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False)
-            Dim fnOneTime As String = m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeCharge, False)
-            Dim fnRecurring As String = m_schBill.Fn(Schema.BilledHistory.Fields.RecurringCharge, False)
-            Dim fnCall As String = m_schBill.Fn(Schema.BilledHistory.Fields.CallCharge, False)
+            Dim fnOneTime As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_OneTime_Charge, False)
+            Dim fnRecurring As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Recurring_Charge, False)
+            Dim fnCall As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Call_Charge, False)
             Dim fnOther As String = m_schBill.Fn(Schema.BilledHistory.Fields.OtherCharge, False)
 
             Dim otName As String = m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeMissionCharge, False)
-            Dim recName As String = m_schBill.Fn(Schema.BilledHistory.Fields.RecurringMissionCharge, False)
-            Dim callName As String = m_schBill.Fn(Schema.BilledHistory.Fields.CallMissionCharge, False)
+            Dim recName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)
+            Dim callName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Call_Charge, False)
 
             Dim fieldList As String
 
@@ -2219,7 +2219,7 @@ Public Class BillingReportTemplate
             Private Sub CreateGetParentCommand()
                 Dim itmAccountGuid As New Unique.Utilities.Search.Item(m_schAccount.Fn(Schema.View.BaseAccountConsolidation.Fields.GUID, False), "=", Me.AccountGUID, DbType.Guid, "", SimpleSqlFunctionType.None)
                 Me.m_helpDAO = New DAOHelper(Nothing, Nothing, Nothing)
-                Me.m_dbCmdGetOrgs = m_baseDAO.BuildCommandWithoutDisplay(Me.m_helpDAO, m_schAccount.ViewName, itmAccountGuid, Nothing, 0, m_schAccount.Fn(Schema.View.BaseAccountConsolidation.Fields.OrganizationGUID, False), Nothing, False)
+                Me.m_dbCmdGetOrgs = m_baseDAO.BuildCommandWithoutDisplay(Me.m_helpDAO, m_schAccount.ViewName, itmAccountGuid, Nothing, 0, m_schAccount.Fn(Schema.View.BaseAccountConsolidation.Fields.OrgGUID, False), Nothing, False)
             End Sub
 
             Public Function AccountOwnOrganization(p_orgGUID As Guid) As Boolean
@@ -2390,7 +2390,7 @@ Public Class BillingReportTemplate
         Protected Overrides Sub CreateResultsTable_AddBillColumns_AddColumn(dtResult As DataTable, dcBill As DataColumn)
             MyBase.CreateResultsTable_AddBillColumns_AddColumn(dtResult, dcBill)
 
-            If dcBill.ColumnName = m_schBill.Fn(BilledHistory.Fields.CallCharge, False) Then
+            If dcBill.ColumnName = m_schBill.Fn(BilledHistory.Fields.Total_Call_Charge, False) Then
                 ' Detail reports add a total minutes column and a total calls column right
                 ' after Call Charge.
                 Dim dcMinutes As New DataColumn(m_callHelper.FnTotalMinutes, GetType(Decimal))
@@ -2407,13 +2407,13 @@ Public Class BillingReportTemplate
 
         Protected Overrides Function GetBillTotal_GetTable_BuildFieldList() As String
             Dim fnGuid As String = m_schBill.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False)
-            Dim fnOneTime As String = m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeCharge, False)
-            Dim fnRecurring As String = m_schBill.Fn(Schema.BilledHistory.Fields.RecurringCharge, False)
-            Dim fnCall As String = m_schBill.Fn(Schema.BilledHistory.Fields.CallCharge, False)
+            Dim fnOneTime As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_OneTime_Charge, False)
+            Dim fnRecurring As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Recurring_Charge, False)
+            Dim fnCall As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Call_Charge, False)
 
             Dim otName As String = m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeMissionCharge, False)
-            Dim recName As String = m_schBill.Fn(Schema.BilledHistory.Fields.RecurringMissionCharge, False)
-            Dim callName As String = m_schBill.Fn(Schema.BilledHistory.Fields.CallMissionCharge, False)
+            Dim recName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)
+            Dim callName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Call_Charge, False)
 
             Dim fieldList As String
 
@@ -2626,7 +2626,7 @@ Public Class BillingReportTemplate
 
         Private Sub UpdateOneTimeChargesForAccountDetail(passDetail As PassDetailData)
             UpdateChargesForAccountDetailBase(passDetail, m_dbCmdAssnOneTime,
-                                              Schema.BilledHistory.Fields.OneTimeCharge,
+                                              Schema.BilledHistory.Fields.Total_OneTime_Charge,
                                               Schema.BilledHistory.Fields.OneTimeMissionCharge,
                                               m_assnOneTimeHelper)
 
@@ -2650,8 +2650,8 @@ Public Class BillingReportTemplate
 
         Private Sub UpdateRecurringChargesForAccountDetail(passDetail As PassDetailData)
             Me.UpdateChargesForAccountDetailBase(passDetail, m_dbCmdAssnRecurring,
-                                              Schema.BilledHistory.Fields.RecurringCharge,
-                                              Schema.BilledHistory.Fields.RecurringMissionCharge,
+                                              Schema.BilledHistory.Fields.Total_Recurring_Charge,
+                                              Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge,
                                               m_assnRecurringHelper)
         End Sub
 
@@ -2711,14 +2711,14 @@ Public Class BillingReportTemplate
             End If
 
             If m_callHelper.Cost > 0 Then
-                Me.UpdateFieldTotal(Me.m_schBill.Fn(Schema.BilledHistory.Fields.CallCharge, False), detailData.DrResults,
+                Me.UpdateFieldTotal(Me.m_schBill.Fn(Schema.BilledHistory.Fields.Total_Call_Charge, False), detailData.DrResults,
                                     m_callHelper.Cost, Me.m_lstCallTypeColumns)
                 Me.UpdateFieldTotal(m_reportHelper.ReportField.FnReimbursableTotal, detailData.DrResults,
                                     m_callHelper.Cost, Me.m_lstCallTypeColumns)
             End If
 
             If m_callHelper.MissionCost > 0 Then
-                Me.UpdateFieldTotal(Me.m_schBill.Fn(Schema.BilledHistory.Fields.CallMissionCharge, False), detailData.DrResults,
+                Me.UpdateFieldTotal(Me.m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Call_Charge, False), detailData.DrResults,
                                     m_callHelper.MissionCost, Me.m_lstCallTypeColumns)
                 Me.UpdateFieldTotal(m_reportHelper.ReportField.FnMissionFundedTotal, detailData.DrResults,
                                     m_callHelper.MissionCost, Me.m_lstCallTypeColumns)
@@ -2877,7 +2877,7 @@ Public Class BillingReportTemplate
                 End If
             End If
 
-            If m_reportHelper.OrganizationLimitScope = Common.Schema.BillingReportTemplate.OrgLimitScope.LimitToOrgChildOrgAndBelow Then
+            If m_reportHelper.OrganizationLimitScope = DTO.Table.BillingReportTemplate.OrgLimitScope.LimitToOrgChildOrgAndBelow Then
                 If m_reportHelper.OrganizationGUID <> Guid.Empty Then
                     passData.InitializeOrgHeirarchyIfNeeded(Me)
 
@@ -3052,7 +3052,7 @@ Public Class BillingReportTemplate
 
             Dim htRollups As New Dictionary(Of Guid, DataRow)
 
-            Dim accountCol As Integer = dtNoAccount.Columns(m_schAccount.Fn(Schema.View.BaseAccountConsolidation.Fields.AccountNumber, False)).Ordinal
+            Dim accountCol As Integer = dtNoAccount.Columns(m_schAccount.Fn(Schema.View.BaseAccountConsolidation.Fields.Account_Number, False)).Ordinal
 
             ' There is one output row per lookup guid. The first row is copied. Later rows for
             ' the same organization add their numeric values into it, integers included, and
@@ -3210,7 +3210,7 @@ Public Class BillingReportTemplate
     Private Class GenerateReportHelper
         Private m_userPrivs As Common.Privileges
         Private m_reportModelState As ModelState
-        Private m_reportHelper As ReportTemplate
+        Private m_reportHelper As Schema.ReportTemplate
 
         Friend Sub New(p_userPrivs As Common.Privileges)
             Me.m_userPrivs = p_userPrivs
@@ -3234,11 +3234,11 @@ Public Class BillingReportTemplate
             End Set
         End Property
 
-        Public Property ReportHelper As ReportTemplate
+        Public Property ReportHelper As Schema.ReportTemplate
             Get
                 Return Me.m_reportHelper
             End Get
-            Private Set(value As ReportTemplate)
+            Private Set(value As Schema.ReportTemplate)
                 Me.m_reportHelper = value
             End Set
         End Property

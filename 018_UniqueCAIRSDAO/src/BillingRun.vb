@@ -276,10 +276,10 @@ Public Class BillingRun
         col = dt.Columns(sch.Fn(Common.Schema.BillingPeriodRun.Fields.BillingStartDate))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
-        col = dt.Columns(sch.Fn(Common.Schema.BillingPeriodRun.Fields.FinalizeDate))
+        col = dt.Columns(sch.Fn(Common.Schema.BillingPeriodRun.Fields.Finalize_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
-        col = dt.Columns(sch.Fn(Common.Schema.BillingPeriodRun.Fields.ReleaseDate))
+        col = dt.Columns(sch.Fn(Common.Schema.BillingPeriodRun.Fields.Release_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
     End Sub
 #End Region
@@ -428,7 +428,7 @@ Public Class BillingRun
         Dim sql As CoreBase.Root.DAOCore.ICommandBuilder = mgr.CreateCommandBuilder()
         Dim qry As New QuerySchema
         sql.AppendRaw($" SELECT {qry.schInv.Fn(Common.Schema.VendorInvoice.Fields.Payment_Terms, True)}, {qry.schInv.Fn(Common.Schema.VendorInvoice.Fields.Invoice_Date, True)},")
-        sql.AppendRaw($" {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.InvoiceNumber, True)}, {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.CreationDate, True)}")
+        sql.AppendRaw($" {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.InvoiceNumber, True)}, {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.Creation_Date, True)}")
         sql.AppendRaw($" FROM {qry.schBillPeriod.TableName} ")
         Call GetJoinsForErrorCheck(sql)
         Call GetCrossApplyForErrorCheck(sql)
@@ -461,10 +461,10 @@ Public Class BillingRun
         sql.AppendRaw("(")
         sql.Append($" SELECT * FROM {qry.schBillPeriod.TableName} as {selectedPeriodAlias} ")
         sql.Append($" WHERE {selectedPeriodAlias}.GUID = @0 ")
-        sql.Append($" AND {selectedPeriodAlias}.{qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.FiscalYear)} =
-            {qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.FiscalYear, True)} ")
-        sql.Append($" AND {selectedPeriodAlias}.{qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.StartDate)} >=
-            {qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.StartDate, True)} ")
+        sql.Append($" AND {selectedPeriodAlias}.{qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.FiscalYearGUID)} =
+            {qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.FiscalYearGUID, True)} ")
+        sql.Append($" AND {selectedPeriodAlias}.{qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.Billing_Start_Date)} >=
+            {qry.schBillPeriod.Fn(Common.Schema.BillingPeriod.Fields.Billing_Start_Date, True)} ")
         sql.AppendRaw($") AS {filterPeriodAlias}")
     End Sub
     Private Sub GetWhereForErrorCheck(ByVal sql As CoreBase.Root.DAOCore.ICommandBuilder)
@@ -614,7 +614,7 @@ Public Class BillingRun
         ' Every dimension of the aggregate is matched. A null dimension becomes IS NULL through
         ' the Guid? overload, so an aggregate with no site lists only rows with no site, not rows
         ' for every site.
-        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.BillingPeriodRunGUID), args.Aggregate.BillingRunGUID))
+        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.BillingRunGUID), args.Aggregate.BillingRunGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.BillingAccountGUID), args.Aggregate.BillingAccountGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.OrganizationGUID), args.Aggregate.OrganizationGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.SiteGUID), args.Aggregate.SiteGUID))
@@ -632,7 +632,7 @@ Public Class BillingRun
         'define search
         Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' Discrepancy rows are matched on run and vendor only.
-        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.BillingPeriodRunGUID), args.Aggregate.BillingRunGUID))
+        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.BillingRunGUID), args.Aggregate.BillingRunGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.VendorGUID), args.Aggregate.VendorGUID))
         Utilities.Search.Helper.MergeSearchToModel(args.ModelState, grp, "SearchController_SearchGroup")
 
@@ -650,7 +650,7 @@ Public Class BillingRun
 
         'define search
         Dim grp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.BillingPeriodRunGUID), args.Aggregate.BillingRunGUID))
+        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.BillingRunGUID), args.Aggregate.BillingRunGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.BillingAccountGUID), args.Aggregate.BillingAccountGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.OrganizationGUID), args.Aggregate.OrganizationGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.SiteGUID), args.Aggregate.SiteGUID))
@@ -834,7 +834,7 @@ Public Class BillingRun
                 Me.DoList(p_modelState, list, True)
                 Dim modifyTable As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(0)
                 Dim col As DataColumn
-                col = modifyTable.Columns(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Call_Date))
+                col = modifyTable.Columns(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Call_Date_and_Time))
                 Common.Display.Properties.ColumnDataFormat(col) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.New_Item, Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.IMEI_Change
@@ -843,7 +843,7 @@ Public Class BillingRun
                 Me.DoList(p_modelState, list, True)
                 Dim modifyTable As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(0)
                 Dim col As DataColumn
-                col = modifyTable.Columns(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Call_Date))
+                col = modifyTable.Columns(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Call_Date_and_Time))
                 Common.Display.Properties.ColumnDataFormat(col) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
             Case Utilities.CostType.Disconnect
@@ -852,7 +852,7 @@ Public Class BillingRun
                 Me.DoList(p_modelState, list, True)
                 Dim modifyTable As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(0)
                 Dim col As DataColumn
-                col = modifyTable.Columns(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Call_Date))
+                col = modifyTable.Columns(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Call_Date_and_Time))
                 Common.Display.Properties.ColumnDataFormat(col) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
             Case Utilities.CostType.Summary
@@ -878,23 +878,23 @@ Public Class BillingRun
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.Credit
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCalls.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallsByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.USD_Call_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.New_Item, Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.IMEI_Change
 
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCalls.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallsByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.USD_Call_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
             Case Utilities.CostType.Disconnect
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCalls.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallsByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.USD_Call_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
             Case Utilities.CostType.Summary
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCalls.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallsByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.USD_Call_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
 
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.System_Call
@@ -990,23 +990,23 @@ Public Class BillingRun
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.Credit
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCharges.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallChargesByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.USD_Item_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
 
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.New_Item, Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.IMEI_Change
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCharges.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallChargesByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.USD_Item_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
             Case Utilities.CostType.Disconnect
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCharges.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallChargesByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.USD_Item_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
             Case Utilities.CostType.Summary
                 AddImportedCallsSearch(p_modelState, showOption, Common.Schema.BillingPeriodImportedCharges.Fields.BillingActionType.ToString)
                 Dim list As New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListImportedCallChargesByRun
-                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.USD_Item_Cost)
+                Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCharges.Fields.Cost)
                 LoadTotalFromSummary(p_modelState, list, sumField)
 
             Case Unique.DTO.Table.BillingPeriodAggregate.BillingActionType.System_Call

@@ -22,7 +22,7 @@ Public Class BuildingType
         ' "Building Type" is the name this DAO is registered under.
         Dim dbh As New CoreBase.DAOBase.DAOBaseHelper(New Actions.BuildingType(), "Building Type")
 
-        dbh.PrimarySortField = Schema.BuildingType.Fields.Name.ToString
+        dbh.PrimarySortField = Schema.BuildingType.Fields.Building_Type.ToString
         dbh.SourceSchema = New Schema.BuildingType
         dbh.Displays.InsertUpdate = Display.BuildingType.InsertUpdate
         dbh.Displays.List = Display.BuildingType.List

@@ -218,7 +218,7 @@ Public Class WorkCenter
         Dim schUserSiteAssoc As New UserSiteAssociation()
         Dim schUserLookup As New UserLookup()
         Dim schUserMain As New User()
-        Dim schLiteCert As New UserCertificate()
+        Dim schLiteCert As New Schema.UserCertificate()
 
 
         Dim selectBuilder As ICommandBuilder = DirectCast(cnx, IBuilderProvider).CreateCommandBuilder()
@@ -297,9 +297,9 @@ Public Class WorkCenter
         ' This raw text starts with AND, so it relies on the work-center condition already
         ' being in the WHERE clause. A NULL disabled flag counts as enabled.
         If dtoTable = schUserMain.TableName Then
-            selectBuilder.AddRawSQLText($" AND ({schUserMain.Fn(User.Fields.DisabledBoolean, True)} IS NULL OR {schUserMain.Fn(User.Fields.DisabledBoolean, True)} !=1) ")
+            selectBuilder.AddRawSQLText($" AND ({schUserMain.Fn(User.Fields.Disabled, True)} IS NULL OR {schUserMain.Fn(User.Fields.Disabled, True)} !=1) ")
         Else
-            selectBuilder.AddRawSQLText($" AND ({schLiteCert.Fn(UserCertificate.Fields.Disabled, True)} IS NULL OR {schLiteCert.Fn(UserCertificate.Fields.Disabled, True)} !=1) ")
+            selectBuilder.AddRawSQLText($" AND ({schLiteCert.Fn(Schema.UserCertificate.Fields.Disabled, True)} IS NULL OR {schLiteCert.Fn(Schema.UserCertificate.Fields.Disabled, True)} !=1) ")
         End If
 
         ' execute the select query and return the results

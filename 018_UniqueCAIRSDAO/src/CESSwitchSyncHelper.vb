@@ -120,22 +120,22 @@ Friend Class CESSwitchSyncHelper
       Return False
     End If
 
-    Select Case CType(req.Status, DTO.Table.SwitchRequest.SwitchRequestStatus)
-      Case DTO.Table.SwitchRequest.SwitchRequestStatus.Completed
+    Select Case CType(req.Status, DTO.Table.SwitchRequest.ProcessStatus)
+      Case DTO.Table.SwitchRequest.ProcessStatus.Completed
         UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.RequestComplete, False)
         Return True
-      Case DTO.Table.SwitchRequest.SwitchRequestStatus.CompletedWithErrors
+      Case DTO.Table.SwitchRequest.ProcessStatus.CompletedWithWarnings
         UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.RequestComplete, False)
         Return True
-      Case DTO.Table.SwitchRequest.SwitchRequestStatus.Failed
-        processHelper.UpdateMessage("Switch request returned a status of failed.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.Error)
-        UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.RequestFailed, True)
+      Case DTO.Table.SwitchRequest.ProcessStatus.Failed
+        processHelper.UpdateMessage("Switch request returned a status of failed.  Sync failed.", DTO.Table.ServiceManagerLogging.NotificationLevel.None)
+        UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_Failed, True)
         Return False
-      Case DTO.Table.SwitchRequest.SwitchRequestStatus.Cancelled
-        processHelper.UpdateMessage("Switch request was cancelled.  Script Cancelled.", DTO.Table.ServiceManagerLogging.NotificationLevel.Error)
-        UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.RequestCancelled, True)
+      Case DTO.Table.SwitchRequest.ProcessStatus.Cancelled
+        processHelper.UpdateMessage("Switch request was cancelled.  Script Cancelled.", DTO.Table.ServiceManagerLogging.NotificationLevel.None)
+        UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.Script_Cancelled, True)
         Return False
-      Case DTO.Table.SwitchRequest.SwitchRequestStatus.InProgress
+      Case DTO.Table.SwitchRequest.ProcessStatus.InProcess
         'Make sure also that this is ready to process.
         If CType(dtoLog.SyncStatus, DTO.Table.SwitchSyncLog.SwitchSyncStatus) = DTO.Table.SwitchSyncLog.SwitchSyncStatus.Saved Then
           UpdateSyncLogStatus(dtoLog, DTO.Table.SwitchSyncLog.SwitchSyncStatus.ReadyForCompare, False)

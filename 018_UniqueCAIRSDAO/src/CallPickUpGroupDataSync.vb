@@ -57,9 +57,9 @@ Public Class CallPickUpGroupDataSync
         Dim cpuGuid As Guid = cpugHelper.GetCpuGuid(searchText, CType(GetSwitchGuidByProjectGuid(projectGuid), System.Guid))
 
         If (notInSwitch = True) Then
-            cmdBldr.AddSQLExpression(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupFK.ToString() & "_CAIRS", "=", cpuGuid, DbType.Guid)
+            cmdBldr.AddSQLExpression(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString() & "_CAIRS", "=", cpuGuid, DbType.Guid)
         Else
-            cmdBldr.AddSQLExpression(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupFK.ToString(), "=", cpuGuid, DbType.Guid)
+            cmdBldr.AddSQLExpression(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString(), "=", cpuGuid, DbType.Guid)
 
         End If
     End Sub

@@ -124,14 +124,14 @@ Public Class CallRecord
         Dim conn As DbConnection = helper.DB.CreateConnection
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
 
-        Dim schArchive As New ArchiveHistory()
-        Dim fldGuid As String = schArchive.Fn(ArchiveHistory.Fields.GUID)
-        Dim fldStatus As String = schArchive.Fn(ArchiveHistory.Fields.Status)
+        Dim schArchive As New Schema.ArchiveHistory()
+        Dim fldGuid As String = schArchive.Fn(Schema.ArchiveHistory.Fields.GUID)
+        Dim fldStatus As String = schArchive.Fn(Schema.ArchiveHistory.Fields.Status)
 
         bldr.AddRawSQLText("UPDATE " & schArchive.TableName & " SET ")
         bldr.AddRawSQLText(fldStatus & " = '" & stat & "' ")
         bldr.AddRawSQLText(" WHERE ")
-        bldr.AddSQLExpression(schArchive.Fn(ArchiveHistory.Fields.GUID), "=", m_PrjGuid, DbType.Guid)
+        bldr.AddSQLExpression(schArchive.Fn(Schema.ArchiveHistory.Fields.GUID), "=", m_PrjGuid, DbType.Guid)
         Dim cmd As DbCommand = bldr.BuildDbCommand
 
         helper.DB.ExecuteNonQuery(cmd)
@@ -363,15 +363,15 @@ Public Class CallRecord
         Dim conn As DbConnection = helper.DB.CreateConnection
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
 
-        Dim schArchive As New ArchiveHistory
-        Dim fldGuid As String = schArchive.Fn(ArchiveHistory.Fields.GUID)
-        Dim fldErrorMsg As String = schArchive.Fn(ArchiveHistory.Fields.ErrorMessage)
-        Dim fldStatus As String = schArchive.Fn(ArchiveHistory.Fields.Status)
+        Dim schArchive As New Schema.ArchiveHistory
+        Dim fldGuid As String = schArchive.Fn(Schema.ArchiveHistory.Fields.GUID)
+        Dim fldErrorMsg As String = schArchive.Fn(Schema.ArchiveHistory.Fields.ErrorMessage)
+        Dim fldStatus As String = schArchive.Fn(Schema.ArchiveHistory.Fields.Status)
 
         bldr.AddRawSQLText("UPDATE " & schArchive.TableName & " SET ")
         bldr.AddRawSQLText(fldErrorMsg & " = '" & ar.Replace("'", "''") & "', " & fldStatus & " = 'Failed' ")
         bldr.AddRawSQLText(" WHERE ")
-        bldr.AddSQLExpression(schArchive.Fn(ArchiveHistory.Fields.GUID), "=", m_PrjGuid, DbType.Guid)
+        bldr.AddSQLExpression(schArchive.Fn(Schema.ArchiveHistory.Fields.GUID), "=", m_PrjGuid, DbType.Guid)
         Dim cmd As DbCommand = bldr.BuildDbCommand
 
         helper.DB.ExecuteNonQuery(cmd)
@@ -514,7 +514,7 @@ Public Class CallRecord
 
         Dim schCallRecord As New Schema.CallRecord
 
-        Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.CallDate, Schema.View.CallRecordList.Fields).ToString
+        Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Date, Schema.View.CallRecordList.Fields).ToString
         Dim TypeFldName As String = CType(Schema.View.CallRecordList.Fields.Type, Schema.View.CallRecordList.Fields).ToString
 
         Dim helper As New DAOHelper
@@ -575,7 +575,7 @@ Public Class CallRecord
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
         Dim cmd As DbCommand
         Dim TypeFldName As String = CType(Schema.View.CallRecordList.Fields.Type, Schema.View.CallRecordList.Fields).ToString
-        Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.CallDate, Schema.View.CallRecordList.Fields).ToString
+        Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Date, Schema.View.CallRecordList.Fields).ToString
         Dim isParent As Boolean = CBool(p_modelState.HashTable("IsParent"))
         Dim whereClause As String = CStr(p_modelState.HashTable("WhereClause"))
         Dim distinctFldName As String = CStr(p_modelState.HashTable("DistinctFldName"))
@@ -647,7 +647,7 @@ Public Class CallRecord
         Dim helper As New DAOHelper
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
         Dim cmd As DbCommand
-        Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.CallDate, Schema.View.CallRecordList.Fields).ToString
+        Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Date, Schema.View.CallRecordList.Fields).ToString
         Dim fromRange As Integer = CInt(p_modelState.HashTable("FromRange"))
         Dim toRange As Integer = CInt(p_modelState.HashTable("ToRange"))
         Dim isParent As Boolean = CBool(p_modelState.HashTable("IsParent"))
@@ -745,14 +745,14 @@ Public Class CallRecord
         bldr.AddRawSQLText("Select * ")
         bldr.AddRawSQLText(" FROM " & schSysSett.TableName)
         bldr.AddRawSQLText(" WHERE ")
-        bldr.AddSQLExpression(schSysSett.Fn(SystemSettings.Fields.Name), "=", "Archive_Bulk_Size", DbType.String)
+        bldr.AddSQLExpression(schSysSett.Fn(Schema.SystemSettings.Fields.Name), "=", "Archive_Bulk_Size", DbType.String)
         Dim cmd As DbCommand = bldr.BuildDbCommand
 
         Dim ds As DataSet = New DataSet
         ds = helper.DB.ExecuteDataSet(cmd)
 
         If ds.Tables(0).Rows.Count > 0 Then
-            Return CInt(ds.Tables(0).Rows(0)(schSysSett.Fn(SystemSettings.Fields.Value)))
+            Return CInt(ds.Tables(0).Rows(0)(schSysSett.Fn(Schema.SystemSettings.Fields.Value)))
         End If
         Return 10000 ' default value, if record not found
     End Function

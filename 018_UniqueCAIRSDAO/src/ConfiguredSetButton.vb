@@ -68,7 +68,7 @@ Public Class ConfiguredSetButton
             Dim qry As New DAOHelper.DAOCommandBuilder(db)
             ' Selects the distinct category types of set types linked to a switch type that has at
             ' least one switch.
-            qry.AddRawSQLText(String.Format("select distinct {0} from {1} join {2} on {3} = {4} join {5} on {6} = {7}", setTypeSch.Fn(Schema.SetType.Fields.CategoryType, True), setTypeSch.TableName, setSwitchSch.TableName, setTypeSch.Fn(Schema.SetType.Fields.SetTypeGUID, True), setSwitchSch.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True), switchSch.TableName, switchSch.Fn(Schema.Switch.Fields.SwitchTypeGUID, True), setSwitchSch.Fn(Schema.SetTypeBySwitchType.Fields.SwitchTypeGUID, True)))
+            qry.AddRawSQLText(String.Format("select distinct {0} from {1} join {2} on {3} = {4} join {5} on {6} = {7}", setTypeSch.Fn(Schema.SetType.Fields.Set_Category, True), setTypeSch.TableName, setSwitchSch.TableName, setTypeSch.Fn(Schema.SetType.Fields.GUID, True), setSwitchSch.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True), switchSch.TableName, switchSch.Fn(Schema.Switch.Fields.Switch_Type, True), setSwitchSch.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, True)))
             Using cmd As System.Data.Common.DbCommand = qry.BuildDbCommand(True)
                 Using ds As DataSet = db.DB.ExecuteDataSet(cmd)
                     ' No rows gives Count - 1 = -1, which in VB declares an empty array, so the
@@ -106,13 +106,13 @@ Public Class ConfiguredSetButton
                         _buttonDisplayTable.Columns.Add("VisibleToUser", GetType(Boolean))
                     End If
                 End If
-                If dispData.DisplayTable.Columns.Contains(Schema.ProfileDisplayField.AdditionalFields.RelatedProfileGUID.ToString) Then
-                    If Not _buttonDisplayTable.Columns.Contains(Schema.ProfileDisplayField.AdditionalFields.RelatedProfileGUID.ToString) Then
-                        _buttonDisplayTable.Columns.Add(Schema.ProfileDisplayField.AdditionalFields.RelatedProfileGUID.ToString, GetType(Guid))
+                If dispData.DisplayTable.Columns.Contains(Schema.ProfileDisplayField.AdditionalFields.ProfileGUID.ToString) Then
+                    If Not _buttonDisplayTable.Columns.Contains(Schema.ProfileDisplayField.AdditionalFields.ProfileGUID.ToString) Then
+                        _buttonDisplayTable.Columns.Add(Schema.ProfileDisplayField.AdditionalFields.ProfileGUID.ToString, GetType(Guid))
                         ' Rows merged before this column existed are given the user's default
                         ' profile, so they do not stay null.
                         For Each row As DataRow In _buttonDisplayTable.Rows
-                            row(Schema.ProfileDisplayField.AdditionalFields.RelatedProfileGUID.ToString) = m_UserPrivs.DefaultProfileGuid
+                            row(Schema.ProfileDisplayField.AdditionalFields.ProfileGUID.ToString) = m_UserPrivs.DefaultProfileGuid
                         Next
                     End If
                 End If
@@ -259,7 +259,7 @@ Public Class ConfiguredSetButton
         Dim resultGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
 
         For Each row As DataRow In buttons.Rows
-            If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.None Then
+            If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.None Then
                 resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.ButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
         Next
@@ -280,7 +280,7 @@ Public Class ConfiguredSetButton
         Dim resultGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
 
         For Each row As DataRow In buttons.Rows
-            If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Then
+            If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Then
                 resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.ButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
         Next
@@ -340,7 +340,7 @@ Public Class ConfiguredSetButton
     ''' </summary>
     Private Sub AddDefaults(ByVal tbl As DataTable)
         Dim confSetButtonSchema As New Schema.View.ConfiguredSetButton
-        Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = 0
+        Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = 0
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.SetButtonIndex, False))) = 0
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonOption, False))) = 0
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonDeviceType, False))) = 0
@@ -359,8 +359,8 @@ Public Class ConfiguredSetButton
         ' Live and deleted GUIDs are made distinct separately and then summed. Example: two live
         ' buttons on properties A plus one deleted button on A gives lineCnt 3 and dirPropCnt 1 +
         ' 1 = 2.
-        lineCnt = (From n As DataRow In buttons.Select Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number).Count + (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number).Count
-        dirPropCnt = (From p As DataRow In buttons.Select() Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select GuidHelper.ObjectToGuid(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)))).Distinct.Count + (From p As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False), DataRowVersion.Original), Guid)).Distinct.Count
+        lineCnt = (From n As DataRow In buttons.Select Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number).Count + (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number).Count
+        dirPropCnt = (From p As DataRow In buttons.Select() Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select GuidHelper.ObjectToGuid(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)))).Distinct.Count + (From p As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False), DataRowVersion.Original), Guid)).Distinct.Count
     End Sub
 
     Private Sub InsertUpdateNumber(ByVal btn As DataRow, ByVal dirLine As DataRow, ByVal dirLineProp As DataRow)
@@ -530,7 +530,7 @@ Public Class ConfiguredSetButton
 
         ' Number buttons without a properties GUID are processed and saved first, and their rows
         ' accepted, before the buttons that have one are processed.
-        Dim inserts As IEnumerable(Of DataRow) = (From n As DataRow In btnTable.Select Where (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False))))
+        Dim inserts As IEnumerable(Of DataRow) = (From n As DataRow In btnTable.Select Where (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False))))
 
         Dim totLineCnt As Integer
         Dim totDirPropCnt As Integer
@@ -565,14 +565,14 @@ Public Class ConfiguredSetButton
         dirLineDao.ProcessRequest(dirLineModState, m_UserPrivs)
         dirLineDs.AcceptChanges()
 
-        Dim updates As IEnumerable(Of DataRow) = (From n As DataRow In btnTable.Select Where (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso Not GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False))))
+        Dim updates As IEnumerable(Of DataRow) = (From n As DataRow In btnTable.Select Where (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso Not GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False))))
 
         For Each btn As DataRow In updates
             ProcessNumber(btn, setBtnDs, dirLineDs, dirLinePropsDs, addedProp, onePropToLine)
         Next
 
         ' Buttons that are not numbers only need their set button row.
-        Dim nonNumInserts As IEnumerable(Of DataRow) = From n As DataRow In btnTable.Select Where (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) <> Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select n
+        Dim nonNumInserts As IEnumerable(Of DataRow) = From n As DataRow In btnTable.Select Where (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) <> Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select n
 
         For Each btn As DataRow In nonNumInserts
             Dim newRow As DataRow
@@ -726,14 +726,14 @@ Public Class ConfiguredSetButton
         ' Deleted Number buttons are split by whether they had a properties GUID. Both groups
         ' delete their directory line. Only the group without one, at otherDelete, also has its
         ' number plan listings marked as last deleted.
-        Dim deleteNumbers As IEnumerable(Of DataRow) = From n As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso Not GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False), DataRowVersion.Original))
+        Dim deleteNumbers As IEnumerable(Of DataRow) = From n As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso Not GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False), DataRowVersion.Original))
         For Each button As DataRow In deleteNumbers
             Dim modState2 As New Utilities.ModelState("DirectoryLine.DELETE")
             modState2.HashTable.Add("GUID", button(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineGuid, False), DataRowVersion.Original))
             dirLineDao.ProcessRequest(modState2, p_userPrivs)
         Next
 
-        Dim otherDelete As IEnumerable(Of DataRow) = From n As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False), DataRowVersion.Original))
+        Dim otherDelete As IEnumerable(Of DataRow) = From n As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso GuidHelper.IsGuidValueEmpty(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False), DataRowVersion.Original))
         For Each button As DataRow In otherDelete
             Dim modState2 As New Utilities.ModelState("DirectoryLine.DELETE")
             modState2.HashTable.Add("GUID", button(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineGuid, False), DataRowVersion.Original))
@@ -744,8 +744,8 @@ Public Class ConfiguredSetButton
         dirLineDao2.DoUpdate_SetDateLastDeletedForNumberPlanListing(
             otherDelete.Select(Function(r) CType(r(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGuid, False), DataRowVersion.Original), Guid)).ToList())
 
-        Dim savedDirLnPROPS As IEnumerable(Of Guid) = (From btn As DataRow In btnTable.Select Where btn.RowState <> DataRowState.Deleted AndAlso CInt(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)), Guid)).Distinct
-        Dim deletedLnPROPS As IEnumerable(Of Guid) = (From d As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False), DataRowVersion.Original), Guid)).Distinct
+        Dim savedDirLnPROPS As IEnumerable(Of Guid) = (From btn As DataRow In btnTable.Select Where btn.RowState <> DataRowState.Deleted AndAlso CInt(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)), Guid)).Distinct
+        Dim deletedLnPROPS As IEnumerable(Of Guid) = (From d As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False), DataRowVersion.Original), Guid)).Distinct
         For Each propGuid As Guid In deletedLnPROPS
             ' A properties record is deleted only when no remaining Number button still uses it,
             ' so shared records survive while any line references them.
@@ -928,7 +928,7 @@ Public Class ConfiguredSetButton
             modelState.HashTable.Add("NoDropDown", True)
             dao.ProcessRequest(modelState, m_UserPrivs)
             Dim ds As DataSet = modelState.GetValueFromHash(Of DataSet)("DataSet")
-            Dim getProfileAccounts As IEnumerable(Of DataRow) = (From n As DataRow In buttons.Select Where (CInt(n(confButton.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = groupType AndAlso (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified)) OrElse (CInt(n(confButton.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso Not GuidHelper.IsGuidValueEmpty(n(fieldToCheck)))).Distinct
+            Dim getProfileAccounts As IEnumerable(Of DataRow) = (From n As DataRow In buttons.Select Where (CInt(n(confButton.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = groupType AndAlso (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified)) OrElse (CInt(n(confButton.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso (n.RowState = DataRowState.Added OrElse n.RowState = DataRowState.Modified) AndAlso Not GuidHelper.IsGuidValueEmpty(n(fieldToCheck)))).Distinct
 
             Dim doUpdate As Boolean = False
             For Each row As DataRow In getProfileAccounts
@@ -971,7 +971,7 @@ Public Class ConfiguredSetButton
             ds.Dispose()
         Else
             Dim deleteModState As Utilities.ModelState
-            Dim getProfileAccounts As IEnumerable(Of DataRow) = (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where Not GuidHelper.IsGuidValueEmpty(n(fieldToCheck, DataRowVersion.Original))).Concat(From m As DataRow In buttons.Select Where m.RowState <> DataRowState.Deleted AndAlso m.RowState <> DataRowState.Detached AndAlso CInt(m(confButton.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso m.RowState = DataRowState.Modified AndAlso GuidHelper.IsGuidValueEmpty(m(fieldToCheck))).Distinct
+            Dim getProfileAccounts As IEnumerable(Of DataRow) = (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where Not GuidHelper.IsGuidValueEmpty(n(fieldToCheck, DataRowVersion.Original))).Concat(From m As DataRow In buttons.Select Where m.RowState <> DataRowState.Deleted AndAlso m.RowState <> DataRowState.Detached AndAlso CInt(m(confButton.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number AndAlso m.RowState = DataRowState.Modified AndAlso GuidHelper.IsGuidValueEmpty(m(fieldToCheck))).Distinct
 
             For Each row As DataRow In getProfileAccounts
                 Dim doDelete As Boolean = False
@@ -1064,7 +1064,7 @@ Public Class ConfiguredSetButton
 
     Private Sub DoOfficHuntGroupManagement(ByVal buttons As DataTable)
         Dim confSetBtnSchema As New Schema.View.ConfiguredSetButton
-        Dim btns As IEnumerable(Of DataRow) = (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select n)
+        Dim btns As IEnumerable(Of DataRow) = (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select n)
         For Each btn As DataRow In btns
             Dim btnGuid As Guid = DirectCast(btn.Item(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineGuid, False), DataRowVersion.Original), Guid)
             Dim huntModState As New Utilities.ModelState("OfficeHuntGroupMember.DELETE.ByNumber")

@@ -176,7 +176,7 @@ Public Class ConfiguredSetButtonDetails
                             ' The three handlers take different arguments. Only NotInCAIRS and
                             ' OutOfSync get the feature lookup, and only OutOfSync gets the
                             ' compare commands.
-                            If CInt(dt.Rows(Row)("Record_State")) = SwitchSyncProject.RecordState.NotInCAIRS Then
+                            If CInt(dt.Rows(Row)("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS Then
                                 'No need to Do anything but send to Set Sync.  Set Sync will call Assignment Sync
                                 sw.Start()
                                 SetSyncNotInCairs.DoNotInCAIRS(SetSyncSharedProcs, dt.Rows(Row), syncCmds, m_SwitchFeatureData, m_ServiceLogHelper, SetLoader)
@@ -185,7 +185,7 @@ Public Class ConfiguredSetButtonDetails
                                 ' Row + 1 gives a 1-based record number in the log, so the
                                 ' first row is reported as Record 1.
                                 m_ServiceLogHelper.UpdateMessage("DoNotInCAIRS Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
-                            ElseIf CInt(dt.Rows(Row)("Record_State")) = SwitchSyncProject.RecordState.NotInSwitch Then
+                            ElseIf CInt(dt.Rows(Row)("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch Then
                                 ' In auto-update runs, rows missing from the switch are
                                 ' skipped before any handler runs. Continue For also bypasses
                                 ' SetRecordToInSync, so these staged rows are marked neither
@@ -199,7 +199,7 @@ Public Class ConfiguredSetButtonDetails
                                 sw.Stop()
                                 Dim elapsed As Long = sw.ElapsedMilliseconds
                                 m_ServiceLogHelper.UpdateMessage("DoNotInSwitch Import, Record " & (Row + 1) & " Elapsed: " & elapsed, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
-                            ElseIf CInt(dt.Rows(Row)("Record_State")) = SwitchSyncProject.RecordState.OutOfSync Then
+                            ElseIf CInt(dt.Rows(Row)("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync Then
                                 'No need to Do anything but send to Set Sync.  Set Sync will call Assignment Sync
                                 sw.Start()
                                 SetSyncOutOfSync.DoOutOfSync(SetSyncSharedProcs, dt.Rows(Row), syncCmds, compareAndSyncCmds, m_SwitchFeatureData, m_ServiceLogHelper, SetLoader)
@@ -732,7 +732,7 @@ Public Class ConfiguredSetButtonDetails
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim cmdBuilderSelect As New DAOHelper.DAOCommandBuilder(m_daoHelper)
                 cmdBuilderSelect.AddRawSQLText("SELECT " & Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.GUID, False) & " FROM " & m_schDirectoryLine.TableName & " WHERE ")
-                cmdBuilderSelect.AddSQLExpression(Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.NumberPlanGUID, False), "=", Guid.Empty, DbType.Guid)
+                cmdBuilderSelect.AddSQLExpression(Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID, False), "=", Guid.Empty, DbType.Guid)
                 cmdBuilderSelect.AddRawSQLText(" AND ")
                 cmdBuilderSelect.AddSQLExpression(Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.PortGUID, False), " IS ", DBNull.Value, DbType.Guid)
 
@@ -1234,7 +1234,7 @@ Public Class ConfiguredSetButtonDetails
                                                                     Me.SchViewSetDevice.ViewName &
                                                  " INNER JOIN " & Me.SchViewSetTypeBySwitchGUID.ViewName &
                                                                     " ON " &
-                                                                    SchViewSetDevice.Fn(View.SetDevice.Fields.SetDevice_BaseSetTypeGUID, True) & " = " & SchViewSetTypeBySwitchGUID.Fn(View.SetTypeBySwitchGUID.Fields.SetTypeGUID, True) &
+                                                                    SchViewSetDevice.Fn(View.SetDevice.Fields.SetDevice_BaseSetTypeGUID, True) & " = " & SchViewSetTypeBySwitchGUID.Fn(View.SetTypeBySwitchGUID.Fields.GUID, True) &
                                                  " WHERE " & Me.SchViewSetDevice.Fn(View.SetDevice.Fields.SetTypeGUID, True) & " = ")
                 cmdBuilderSelect.AddSQLParameter(SchViewSetDevice.Fn(View.SetDevice.Fields.SetTypeGUID, False), Guid.Empty, DbType.Guid)
 

@@ -33,8 +33,8 @@ Public Class ConfiguredSetDataSync
     ''' </summary>
     Private Shared Function Settings() As DAOBaseHelper
         Dim DAO As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.ConfiguredSetDataSync, "ConfiguredSetDataSync")
-        DAO.ParentGuidFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
-        DAO.DeleteFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
+        DAO.ParentGuidFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
+        DAO.DeleteFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
         DAO.SourceSchema = New Unique.CAIRS.Common.Schema.View.ConfiguredSetDataSyncView
         DAO.Displays.InsertUpdate = "ConfiguredSetDataSync.InsertUpdate"
         DAO.Displays.List = "ConfiguredSetDataSync.List"
@@ -71,7 +71,7 @@ Public Class ConfiguredSetDataSync
                 ' Not-in-switch view: only the first five columns and the _CAIRS columns remain
                 ' visible.
                 Unique.CAIRS.Common.Display.Properties.ColumnVisible(dc, True) = False
-            ElseIf SyncState = DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Live AndAlso dc.ColumnName.Contains("_CAIRS") AndAlso Not notInSwitchRecords Then
+            ElseIf SyncState = DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete AndAlso dc.ColumnName.Contains("_CAIRS") AndAlso Not notInSwitchRecords Then
                 ' Live rows outside the not-in-switch view hide the CAIRS columns and show only
                 ' the switch values.
                 Unique.CAIRS.Common.Display.Properties.ColumnVisible(dc, True) = False
@@ -133,7 +133,7 @@ Public Class ConfiguredSetDataSync
         Cmd.AddRawSQLText(" AND Record_State <> " & notInSwitch & ") THEN 1 ELSE 0 END) AS" & " UnableToSync ")
         Cmd.AddRawSQLText("FROM " & tableName & " WHERE ")
         ' The project GUID goes in as a typed parameter, not as SQL text.
-        Cmd.AddSQLExpression(SwitchSyncCommonFields.Cairs_Project_GUID.ToString, "=", projectGuid, DbType.Guid)
+        Cmd.AddSQLExpression(SwitchSyncCommonFields.SyncProjectGUID.ToString, "=", projectGuid, DbType.Guid)
         Dim dbCmd As System.Data.Common.DbCommand = Cmd.BuildDbCommand(True)
         Dim FoundDataTable As DataTable = Nothing
         DataTableLoader.FillTable(FoundDataTable, DAO, dbCmd)
@@ -179,9 +179,9 @@ Public Class ConfiguredSetDataSync
         Dim Cmd As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(DAO)
         Cmd.AddRawSQLText("SELECT COUNT(*) ")
         Cmd.AddRawSQLText("FROM " & tableName & " WHERE ")
-        Cmd.AddSQLExpression(SwitchSyncCommonFields.Cairs_Project_GUID.ToString, "=", projectGuid, DbType.Guid)
+        Cmd.AddSQLExpression(SwitchSyncCommonFields.SyncProjectGUID.ToString, "=", projectGuid, DbType.Guid)
         Cmd.AddRawSQLText(" AND ")
-        Cmd.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InQueue, DbType.Int32)
+        Cmd.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Waiting_Evaluation, DbType.Int32)
         Dim dbCmd As System.Data.Common.DbCommand = Cmd.BuildDbCommand(True)
         Dim ProcessingRowCount As Integer = DAO.DB.ExecuteScalar(dbCmd)
         Return ProcessingRowCount > 0
@@ -226,14 +226,14 @@ Public Class ConfiguredSetDataSync
             ' Two groups split on Status: one for NULL, one for text without EXCEPTION. NOT LIKE
             ' alone would skip NULL rows. Both groups exclude InSync, InProgress and NotInSwitch
             ' rows, as the OutOfSync count does.
-            Dim searchGroup As New Unique.Utilities.Search.Group(SearchOperator.AnyAll)
-            Dim group1 As New Unique.Utilities.Search.Group(SearchOperator.AllAny)
+            Dim searchGroup As New Unique.Utilities.Search.Group(SearchOperator.[OR])
+            Dim group1 As New Unique.Utilities.Search.Group(SearchOperator.[AND])
             group1.AddItemToSearch(New Unique.Utilities.Search.Item(Status, " IS ", DBNull.Value, DbType.String, "", SimpleSqlFunctionType.None))
             group1.AddItemToSearch(New Unique.Utilities.Search.Item(ProcessState, "<>", InSync, DbType.Byte, "", SimpleSqlFunctionType.None))
             group1.AddItemToSearch(New Unique.Utilities.Search.Item(ProcessState, "<>", InProgress, DbType.Byte, "", SimpleSqlFunctionType.None))
             group1.AddItemToSearch(New Unique.Utilities.Search.Item(RecordState, "<>", NotInSwitchState, DbType.Byte, "", SimpleSqlFunctionType.None))
             searchGroup.AddGroupToSearch(group1)
-            Dim group2 As New Unique.Utilities.Search.Group(SearchOperator.AllAny)
+            Dim group2 As New Unique.Utilities.Search.Group(SearchOperator.[AND])
             group2.AddItemToSearch(New Unique.Utilities.Search.Item(Status, " NOT LIKE ", "%EXCEPTION%", DbType.String, "", SimpleSqlFunctionType.None))
             group2.AddItemToSearch(New Unique.Utilities.Search.Item(ProcessState, "<>", InSync, DbType.Byte, "", SimpleSqlFunctionType.None))
             group2.AddItemToSearch(New Unique.Utilities.Search.Item(ProcessState, "<>", InProgress, DbType.Byte, "", SimpleSqlFunctionType.None))
@@ -243,7 +243,7 @@ Public Class ConfiguredSetDataSync
         End If
         ' The project filter applies in both branches.
         Cmd.AddAndClause()
-        Cmd.AddSQLExpression(SwitchSyncCommonFields.Cairs_Project_GUID.ToString, "=", projectGuid, DbType.Guid)
+        Cmd.AddSQLExpression(SwitchSyncCommonFields.SyncProjectGUID.ToString, "=", projectGuid, DbType.Guid)
         'Handles adding additional search criteria that can be different by schema
         If Not String.IsNullOrEmpty(searchCriteriaText) Then
             ' The parentheses keep the OR terms of the extra criteria inside this AND. Without
@@ -276,7 +276,7 @@ Public Class ConfiguredSetDataSync
         cmdBldr.AddSQLExpression(Schema.View.ConfiguredSetButtonDetails.SpecialFields.Fn.ToString & fieldAppend, "=", searchText, DbType.String)
         cmdBldr.AddOrClause()
         'PBX directory number section (DNLYNX)
-        cmdBldr.AddRawSQLText(String.Format("{0}{1} {2} ", setDetail.dl.Fn(Schema.DirectoryLine.Fields.Main_GUID, False), fieldAppend, "="))
+        cmdBldr.AddRawSQLText(String.Format("{0}{1} {2} ", setDetail.dl.Fn(Schema.DirectoryLine.Fields.GUID, False), fieldAppend, "="))
         ' TOP 1 takes one GUID when several numbers share the text. If nothing matches, the
         ' subquery yields NULL and this term matches no row.
         cmdBldr.AddRawSQLText(String.Format("(SELECT TOP 1 {0} FROM {1} WHERE ", "GUID", number.TableName))

@@ -108,7 +108,7 @@ Public Class SetSync_NotInSwitch
         timerMiliSeconds = debugTimer.ElapsedMilliseconds
         processingDetails = processingDetails & ", Process Delete: " & timerMiliSeconds
 
-        serviceLog.UpdateMessage("DoNotInSwitch. " & processingDetails, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.DebugText)
+        serviceLog.UpdateMessage("DoNotInSwitch. " & processingDetails, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic)
 
     End Sub
 
@@ -122,18 +122,18 @@ Public Class SetSync_NotInSwitch
         ' again.
         m_setManagMs = Nothing
 
-        Dim setTypeGuidColName As String = m_schSetMain.Fn(SetMain.Fields.SetTypeGUID, False) & "_CAIRS"
-        Dim switchGuidColName As String = m_schSetMain.Fn(SetMain.Fields.SwitchGUID, False) & "_CAIRS"
-        Dim buttonNumberColName As String = m_schSetButton.Fn(SetButton.Fields.ButtonNumber, False) & "_CAIRS"
-        Dim buttonTypeColName As String = m_schSetButton.Fn(SetButton.Fields.ButtonType, False) & "_CAIRS"
-        Dim buttonChannelColName As String = m_schSetButton.Fn(SetButton.Fields.Channel, False) & "_CAIRS"
+        Dim setTypeGuidColName As String = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetTypeGUID, False) & "_CAIRS"
+        Dim switchGuidColName As String = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, False) & "_CAIRS"
+        Dim buttonNumberColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber, False) & "_CAIRS"
+        Dim buttonTypeColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType, False) & "_CAIRS"
+        Dim buttonChannelColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.Channel, False) & "_CAIRS"
         ' The qualified name is used with its dots removed. For example, a name "A.B" becomes
         ' column "AB_CAIRS".
-        Dim setGuidColName As String = m_schSetMain.Fn(SetMain.Fields.SetGUID, True).Replace(".", "") & "_CAIRS"
+        Dim setGuidColName As String = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetGUID, True).Replace(".", "") & "_CAIRS"
         ' m_buttonName and m_directoryName hold column names, not values.
-        m_buttonName = m_schSetButton.Fn(SetButton.Fields.ButtonName, True).Replace(".", "") & "_CAIRS"
-        m_directoryName = m_schDirectoryLine.Fn(DirectoryLine.Fields.DirectoryName, True).Replace(".", "") & "_CAIRS"
-        Dim callingTechnRestriction As String = m_schDirLineProp.Fn(DirectoryLineProperties.Fields.CallingTechnicologyRestrictionIsActive, True).Replace(".", "") & "_CAIRS"
+        m_buttonName = m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonName, True).Replace(".", "") & "_CAIRS"
+        m_directoryName = m_schDirectoryLine.Fn(Common.Schema.DirectoryLine.Fields.DirectoryName, True).Replace(".", "") & "_CAIRS"
+        Dim callingTechnRestriction As String = m_schDirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CallingTechnicologyRestrictionIsActive, True).Replace(".", "") & "_CAIRS"
 
         m_setTypeGuid = GuidHelper.ObjectToGuid(record(setTypeGuidColName))
 
@@ -189,7 +189,7 @@ Public Class SetSync_NotInSwitch
             ' the m_directoryName column. When the check finds null, dlGuid stays Guid.Empty
             ' and is used as-is in the member filter below.
             If Not record("DirectoryLineGUID") Is DBNull.Value Then dlGuid = GuidHelper.ObjectToGuid(record(m_directoryName))
-            If Not record(DirectoryLine.Fields.PortGUID.ToString) Is DBNull.Value Then portGuid = GuidHelper.ObjectToGuid(record(DirectoryLine.Fields.PortGUID.ToString))
+            If Not record(Common.Schema.DirectoryLine.Fields.PortGUID.ToString) Is DBNull.Value Then portGuid = GuidHelper.ObjectToGuid(record(Common.Schema.DirectoryLine.Fields.PortGUID.ToString))
 
             Dim rows() As DataRow
 
@@ -370,7 +370,7 @@ Friend Class SetSync_SharedProcs
     Friend Sub GetFeatureType(ByVal record As DataRow, ByVal mySyncCommands As ConfiguredSetButtonDetails.SyncCommands)
 
         ' Uses the unqualified directory number column name, with no "_CAIRS" suffix.
-        Dim directoryLineExists As Boolean = Not record(m_schDirLine.Fn(DirectoryLine.Fields.DirectoryNumber, False)) Is DBNull.Value
+        Dim directoryLineExists As Boolean = Not record(m_schDirLine.Fn(Common.Schema.DirectoryLine.Fields.DirectoryNumber, False)) Is DBNull.Value
 
         If directoryLineExists Then
             If m_portGUID <> Guid.Empty Then
@@ -559,7 +559,7 @@ Public Class HuntGroupMemberDataSync
         Dim lookupHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim tmpBuilder As New DAOHelper.DAOCommandBuilder(lookupHelper)
         tmpBuilder.AddRawSQLText("SELECT GUID FROM SwitchHuntGroup WHERE ")
-        tmpBuilder.AddSQLExpression(Common.Schema.SwitchHuntGroup.Fields.Name.ToString, "=", searchText, DbType.String)
+        tmpBuilder.AddSQLExpression(Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString, "=", searchText, DbType.String)
         Dim tmpCMD As System.Data.Common.DbCommand = tmpBuilder.BuildDbCommand(True)
         Dim huntGroupGuid As Object = lookupHelper.DB.ExecuteScalar(tmpCMD)
         cmdBldr.AddSQLExpression(Common.Schema.View.SwitchHuntGroupMemberView.Fields.SwitchHuntGroupGUID.ToString, "=", huntGroupGuid, DbType.Guid)

@@ -158,14 +158,14 @@ Partial Public Class ConfiguredSetDevice
     Using helper As New DAOHelper(Nothing, Nothing)
       Dim builder = New DAOHelper.DAOCommandBuilder(helper)
       builder.AddRawSQLText(String.Format("select distinct {0} from {1} join {2} on {3} = {4} join {5} on {6} = {7}",
-      setTypeSchema.Fn(Common.Schema.SetType.Fields.CategoryType, True),
+      setTypeSchema.Fn(Common.Schema.SetType.Fields.Set_Category, True),
       setTypeSchema.TableName,
       typeBySwitch.TableName,
       setTypeSchema.Fn(Common.Schema.SetType.Fields.GUID, True),
       typeBySwitch.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGuid, True),
       switchSchema.TableName,
-      switchSchema.Fn(Common.Schema.Switch.Fields.SwitchType, True),
-      typeBySwitch.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchTypeId, True)))
+      switchSchema.Fn(Common.Schema.Switch.Fields.Switch_Type, True),
+      typeBySwitch.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True)))
       Using comm As DbCommand = builder.BuildDbCommand(True)
         Using ds As DataSet = helper.DB.ExecuteDataSet(comm)
           ' Unlike the switch list, this has exactly one slot per row. An empty result gives an

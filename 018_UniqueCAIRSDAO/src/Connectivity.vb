@@ -404,9 +404,9 @@ Friend Class Connectivity
         myCmdCrossConnect.ListCrossImportDetail.CrossConnectGUID = crossConnectGUID
         dtCrossImportDetail = myCmdCrossConnect.ListCrossImportDetail.ExecuteDataTable
 
-        Dim result As Boolean = SameConnectivityCheck(dtCrossPath, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPath, False), dtCrossImportDetail, schCrossImportDetail.Fn(Schema.CrossImportDetail.Fields.ConnectionPath, False))
+        Dim result As Boolean = SameConnectivityCheck(dtCrossPath, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), dtCrossImportDetail, schCrossImportDetail.Fn(Schema.CrossImportDetail.Fields.ConnectionPath, False))
         If result = True Then
-            result = SameConnectivityCheck(dtCrossImportDetail, schCrossImportDetail.Fn(Schema.CrossImportDetail.Fields.ConnectionPath, False), dtCrossPath, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPath, False))
+            result = SameConnectivityCheck(dtCrossImportDetail, schCrossImportDetail.Fn(Schema.CrossImportDetail.Fields.ConnectionPath, False), dtCrossPath, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False))
         End If
 
         Return result
@@ -619,7 +619,7 @@ Friend Class Connectivity
         sqlBuilder.AddRawSQLText("SELECT ")
         sqlBuilder.AddRawSQLText(schConnectionMult.TableName & ".*")
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(schTerminalFrame.Fn(Schema.TerminalFrame.Fields.FrameName, False))
+        sqlBuilder.AddRawSQLText(schTerminalFrame.Fn(Schema.TerminalFrame.Fields.Frame_Name, False))
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(schConnectionMult.TableName)
         sqlBuilder.AddRawSQLText(" LEFT OUTER JOIN ")
@@ -905,7 +905,7 @@ Friend Class Connectivity
 
         Dim bldgSearchSql As New DAOHelper.DAOCommandBuilder(daoHelper)
         bldgSearchSql.AddRawSQLText("SELECT ")
-        bldgSearchSql.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.BuildingName, False))
+        bldgSearchSql.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building_Name, False))
         bldgSearchSql.AddRawSQLText(" FROM ")
         bldgSearchSql.AddRawSQLText(schBuilding.TableName)
         bldgSearchSql.AddWhereClause()
@@ -1143,9 +1143,9 @@ Friend Class Connectivity
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim schCrossPath As New Schema.CrossPath
 
-        Dim filterFieldName As String = schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPath, False)
-        Dim valueFieldName As String = schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionGUID, False)
-        Dim searchTermItem As New Utilities.Search.Item(schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPath, False), "=", searchTerm, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim filterFieldName As String = schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False)
+        Dim valueFieldName As String = schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False)
+        Dim searchTermItem As New Utilities.Search.Item(schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), "=", searchTerm, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
 
         Dim dtFindConnection As DataTable = MyBase.DoSelectWithoutDisplay(schCrossPath.TableName, searchTermItem, False, Nothing, 0, valueFieldName, Nothing, False)
 
@@ -1949,11 +1949,11 @@ Friend Class Connectivity
                         sqlSelect.Append(" AS ")
                         sqlSelect.Append("ValueKEY")
 
-                    Case View.ConnectivityBuildingPickList.Fields.BuildingName.ToString
+                    Case View.ConnectivityBuildingPickList.Fields.Building_Name.ToString
                         sqlSelect.Append(" AS ")
                         sqlSelect.Append("DataVALUE")
 
-                    Case View.ConnectivityBuildingPickList.Fields.SiteAlias.ToString
+                    Case View.ConnectivityBuildingPickList.Fields.Site.ToString
                         'Skip the site alias field
 
                     Case View.ConnectivityBuildingPickList.Fields.TerminalGUID.ToString
@@ -2526,14 +2526,14 @@ Friend Class Connectivity
         daoCross.AddRawSQLText(") AS MAXPOS")
         daoCross.AddCommaToSQLText()
 
-        daoCross.AddRawSQLText(Schema.CrossPath.Fields.ConnectionGUID.ToString)
+        daoCross.AddRawSQLText(Schema.CrossPath.Fields.ConnectionPathGUID.ToString)
         daoCross.AddCommaToSQLText()
 
         daoCross.AddRawSQLText(Schema.CrossPath.Fields.TerminalConnectionGUID.ToString)
         daoCross.AddRawSQLText(" FROM CrossPath")
 
         daoCross.AddRawSQLText(" GROUP BY ")
-        daoCross.AddRawSQLText(Schema.CrossPath.Fields.ConnectionGUID.ToString)
+        daoCross.AddRawSQLText(Schema.CrossPath.Fields.ConnectionPathGUID.ToString)
         daoCross.AddCommaToSQLText()
         daoCross.AddRawSQLText(Schema.CrossPath.Fields.TerminalConnectionGUID.ToString)
 
@@ -2542,7 +2542,7 @@ Friend Class Connectivity
 
         Dim dtConnPathList As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables("ConnectivityPathList")
         For Each drPathListRow As DataRow In dtConnPathList.Rows
-            Dim drRowAr() As DataRow = dtCrossPathView.Select(Schema.CrossPath.Fields.ConnectionGUID.ToString _
+            Dim drRowAr() As DataRow = dtCrossPathView.Select(Schema.CrossPath.Fields.ConnectionPathGUID.ToString _
                                            & "='" & drPathListRow.Item(View.ConnectivityPathList.Fields.ConnectionGUID.ToString).ToString _
                                            & "' and " & Schema.CrossPath.Fields.TerminalConnectionGUID.ToString & "='" & drPathListRow.Item(View.ConnectivityPathList.Fields.TerminalConnectionGUID.ToString).ToString & "'")
 
@@ -2696,10 +2696,10 @@ Friend Class Connectivity
         Dim returnValue As New CrossUpdateHelper
 
         'Get the current cross path data
-        returnValue.dbAdapter = DoUpdate_FillCrossData(daoHelper, dtUpdate, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionGUID, False), crossGuid, dbTrans, True)
+        returnValue.dbAdapter = DoUpdate_FillCrossData(daoHelper, dtUpdate, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), crossGuid, dbTrans, True)
 
         'Sync path from the View to the Main Table
-        Dim intCrossPathRowsSaved As Integer = SyncTableFromView(dtUpdate, dtCrossPathView, schCrossPathView, schCrossPathView.Fn(View.ConnectivityPathList.Fields.PathGUID), schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPath, False), Connectivity.MissingViewRowAction.ThrowError, schCrossPath.Fn(Schema.CrossPath.Fields.PathEndGUID, False))
+        Dim intCrossPathRowsSaved As Integer = SyncTableFromView(dtUpdate, dtCrossPathView, schCrossPathView, schCrossPathView.Fn(View.ConnectivityPathList.Fields.PathGUID), schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), Connectivity.MissingViewRowAction.ThrowError, schCrossPath.Fn(Schema.CrossPath.Fields.PathEndGUID, False))
 
         'Save the Cross Path changes
         returnValue.dtMain = dtUpdate
@@ -3387,10 +3387,10 @@ Friend Class Connectivity
                 Dim dao As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
                 'Pickup Path GUID
-                dao.AddRawSQLText("SELECT " & m_schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPath, False) & " FROM " & m_schCrossPath.TableName)
+                dao.AddRawSQLText("SELECT " & m_schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False) & " FROM " & m_schCrossPath.TableName)
 
                 dao.AddRawSQLText(" WHERE ")
-                dao.AddSQLExpression(m_schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionGUID, False), "=", Guid.Empty, DbType.Guid)
+                dao.AddSQLExpression(m_schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), "=", Guid.Empty, DbType.Guid)
 
                 m_dbCmd = dao.BuildDbCommand(True)
             End Sub

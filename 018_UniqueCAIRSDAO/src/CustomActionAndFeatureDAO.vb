@@ -120,7 +120,7 @@ Public Class SwitchFeaturesByPackageDetailed
     Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(dao)
     ' All three conditions are joined with AND, so only rows for this package, switch and
     ' category together are returned.
-    cmdBuilder.AddRawSQLText("SELECT * FROM " & sf.TableName & " WHERE ")
+    cmdBuilder.AddRawSQLText("SELECT * FROM " & sf.ViewName & " WHERE ")
 
     cmdBuilder.AddSQLExpression(sf.Fn(Schema.View.SwitchFeaturesByPackageDetailed.Fields.SwitchFeaturesPackageGUID), "=", featurePkgGuid, DbType.Guid)
     cmdBuilder.AddRawSQLText(" AND ")

@@ -413,7 +413,7 @@ Public Class CustomReportTemplate
 		Dim invalidRowCount As Integer
 
 
-		Using cfData As New core.Root.DAOCore.DAODataCommand.StandardLoadSingle(Of Unique.DTO.Table.WorkFlowCustomField.DTOBasic)()
+		Using cfData As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadSingle(Of Unique.DTO.Table.WorkFlowCustomField.DTOBasic)()
 			Dim cf As Unique.DTO.Table.WorkFlowCustomField.DTOBasic = cfData.GetNullDTO
 
 			For Each dr As DataRow In ctcTable.Rows

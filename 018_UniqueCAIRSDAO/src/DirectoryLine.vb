@@ -1021,7 +1021,7 @@ Public Class DirectoryLine
 											{setType.TableName} ON {setMain.Fn(Common.Schema.SetMain.Fields.SetTypeGUID, True)} = {setType.Fn(Common.Schema.SetType.Fields.GUID, True)}  INNER JOIN
 											{setTypeBySwitchType.TableName} ON {setType.Fn(Common.Schema.SetType.Fields.GUID, True)}=  {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True)}  INNER JOIN
 											{numberPlanListing.TableName} ON {dirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, True)}  = {numberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, True)}  INNER JOIN
-											{switchs.TableName} ON  {setMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, True)}  = {switchs.Fn(Common.Schema.Switch.Fields.GUID, True)} AND {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchTypeGUID, True)} = {switchs.Fn(Common.Schema.Switch.Fields.Switch_Type, True)}  INNER JOIN
+											{switchs.TableName} ON  {setMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, True)}  = {switchs.Fn(Common.Schema.Switch.Fields.GUID, True)} AND {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True)} = {switchs.Fn(Common.Schema.Switch.Fields.Switch_Type, True)}  INNER JOIN
 												 (SELECT {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID)}, MIN({setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.PATNumberPlanButtonNumber)}) AS LowestButtonNumberOnSet
 												   FROM {setTypeVirtualButton.TableName}
 												   GROUP BY  {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeVirtualButtonGUID)}) AS derivedSetTypeVirtButton ON 

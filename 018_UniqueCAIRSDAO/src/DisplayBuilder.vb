@@ -770,7 +770,7 @@ Public Class DisplayBuilder
   Private Sub GetCustomFieldNames(ByVal displaySchema As Common.Display.Defaults.DisplaySchemaData, ByVal dsMain As DataSet, ByVal tableName As String)
     'Called after loading the objects (not lookups).  No need to set lookup field names, that is done in another procedure.
 
-    Unique.CAIRS.Common.Helpers.DAOCore.FieldCustomization.LoadCustomNamesForDropdowns.SetDataCaptions(dsMain)
+    Unique.CAIRS.Common.Helpers.DAOCore.FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(dsMain)
 
     GetCustomFieldNames(displaySchema.SourceSchema.DataFields, dsMain.Tables(tableName))
   End Sub
@@ -1509,7 +1509,7 @@ Public Class DisplayBuilder
         CustomFieldRow(dcCustom.FnReadOnly) = dr(dcCustom.FnReadOnly)
         CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible))
         CustomFieldRow(ordColumnWidth) = dr(ordColumnWidthDisplayCode)
-        CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID))
+        CustomFieldRow(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position)) = dr(dcCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position))
         ' Added rows belong to the current profile when the table has a profile column.
         If ordProfileGUID >= 0 Then
           CustomFieldRow(ordProfileGUID) = m_profileGUID
@@ -1576,7 +1576,7 @@ Public Class DisplayBuilder
     sqlBuilder.AddRawSQLText(" ORDER BY ")
     sqlBuilder.AddRawSQLText(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.DisplayKey))
     sqlBuilder.AddCommaToSQLText()
-    sqlBuilder.AddRawSQLText(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID))
+    sqlBuilder.AddRawSQLText(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position))
 
     'Now, fill the data table with appropriate information
     Dim dbcmd As System.Data.Common.DbCommand = sqlBuilder.BuildDbCommand()
@@ -1610,18 +1610,18 @@ Public Class DisplayBuilder
     Dim dcCurrentDisplay As New Common.Schema.DisplayCustomization
     Dim ordFldNameDisplay As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
 
-    Dim ordSeqNumber As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID)).Ordinal
+    Dim ordSeqNumber As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position)).Ordinal
     Dim ordColWidth As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
 
     Dim ordReadOnly As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.FnReadOnly).Ordinal
     Dim ordVisible2 As Integer = dtCurrentDisplay.Columns("VisibleToUser").Ordinal
 
-    Dim ordSeqNumberClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID)).Ordinal
+    Dim ordSeqNumberClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position)).Ordinal
     Dim ordVisibleClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
     Dim ordColWidthClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
 
-    Dim ordVisibleToUser As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.AdditionalField1)).Ordinal
-    Dim ordVisibleToUserClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.AdditionalField1)).Ordinal
+    Dim ordVisibleToUser As Integer = dtCurrentDisplay.Columns(dcCurrentDisplay.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
+    Dim ordVisibleToUserClient As Integer = dtUserDisplay.Columns(dcUserCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
 
     'If profile, insert the system fields into the custom preference hashtable.
     If displayLoadOption = DisplayType.CustomOnly Then
@@ -1831,7 +1831,7 @@ Public Class DisplayBuilder
     Dim strFieldName As String
 
     Dim orderByFields As Hashtable = New Hashtable
-    If orderByClauseToIncludeInSelect <> String.Empty Then orderByFields = sqlBuilder.ReturnOrderByFieldsAsHashtable(orderByClauseToIncludeInSelect)
+    If orderByClauseToIncludeInSelect <> String.Empty Then orderByFields = sqlBuilder.ReturnOrderByFieldsAsHashtable(orderByClauseToIncludeInSelect, False)
 
     'parse through the display table dt, finding each visible field
     'select a distinct set of tables and the create the primary part of the sql statement
@@ -1842,7 +1842,7 @@ Public Class DisplayBuilder
       If removeHiddenFields AndAlso Not CBool(dr(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible))) Then
         Continue For
       End If
-      Dim SourceTableName As String = CStr(dr(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.SourceTable)))
+      Dim SourceTableName As String = CStr(dr(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Table_Name)))
       ' Only display rows from the primary view are selected, compared without case; rows from
       ' other source tables are not.
       If StrComp(SourceTableName, sourceTable, CompareMethod.Text) = 0 Then
@@ -1998,7 +1998,7 @@ Public Class DisplayBuilder
     sqlBuilder.AddRawSQLText(" ORDER BY ")
     sqlBuilder.AddRawSQLText(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.DisplayKey))
     sqlBuilder.AddCommaToSQLText()
-    sqlBuilder.AddRawSQLText(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID))
+    sqlBuilder.AddRawSQLText(dcDisplayCustomization.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position))
 
     Return sqlBuilder.BuildDbCommand()
 
@@ -2019,7 +2019,7 @@ Public Class DisplayBuilder
     'Specify the sort order of the data.  This ensures that records are returned in 
     '   sequence number order
     sqlBuilder.AddRawSQLText(" ORDER BY ")
-    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.SequenceID))
+    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position))
 
     Return sqlBuilder.BuildDbCommand()
 

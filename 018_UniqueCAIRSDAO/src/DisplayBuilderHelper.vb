@@ -173,7 +173,7 @@ Public Class DisplayBuilderHelper
         For Each drProfile In dtDisplayGroupGUIDs.Rows
             ' Rows not flagged Default are ignored. Each flagged row replaces the builder, so
             ' when several are flagged the last one read wins.
-            If CBool(drProfile(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.[Default], False))) Then
+            If CBool(drProfile(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.Use_Custom_Display, False))) Then
                 userProfileExists = True
                 Dim displayGroupGuid As New Guid(drProfile(profileGroup.Fn(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.ProfileGUID, False)).ToString())
                 builder = New DisplayBuilder(daoHelper, displayKey, displayGroupGuid)
@@ -201,7 +201,7 @@ Public Class DisplayBuilderHelper
             .AddRawSQLText("SELECT ")
             .AddRawSQLText(profileGroup.TableName)
             .AddRawSQLText(".*, ")
-            .AddRawSQLText(userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields.[Default], True))
+            .AddRawSQLText(userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields.PrecedenceLevel, True))
             .AddRawSQLText(" FROM ")
 
             .AddRawSQLText(profileGroup.TableName)
@@ -222,7 +222,7 @@ Public Class DisplayBuilderHelper
             ' Rows are ordered by Default ascending, so flagged rows come after unflagged
             ' ones, and the loop above keeps the last of them.
             .AddRawSQLText(" ORDER BY ")
-            .AddRawSQLText(userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields.[Default], True))
+            .AddRawSQLText(userProfile.Fn(CAIRS.Common.Schema.UserProfileAssociation.Fields.PrecedenceLevel, True))
         End With
 
         Return commandBuilder.BuildDbCommand(True)
@@ -252,7 +252,7 @@ Public Class DisplayBuilderHelper
             .AddNoLock()
 
             .AddRawSQLText(" ON ")
-            .AddRawSQLText(profileGroup.SQLJoin(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.ProfileGUID, "=", subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields._GUID_Profile, True)))
+            .AddRawSQLText(profileGroup.SQLJoin(CAIRS.Common.Schema.ProfileDisplayGroup.Fields.ProfileGUID, "=", subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields.ProfileGUID, True)))
 
             .AddRawSQLText(" WHERE ")
             .AddSQLExpression(subscriber.Fn(CAIRS.Common.Schema.SubscriberMain.Fields.GUID, False), "=", subscriberGUID, System.Data.DbType.Guid)

@@ -131,17 +131,17 @@ Public Class DropDowns
                    Case Schema.ConfigurationPackage.TblName & "." & Schema.ConfigurationPackage.Fields.WorkFlowGUID.ToString
                        BuildConfigPkgWorkFlowDropDown(dCol.ColumnName)
 
-                   Case Schema.BillingAccount.TblName & "." & Schema.BillingAccount.Fields.AddressGUID.ToString
+                   Case Schema.BillingAccount.TblName & "." & Schema.BillingAccount.Fields.BillingAddressGUID.ToString
                        BuildAddressDropDown(dCol.ColumnName)
 
                    Case Schema.NumberPlanListing.TblName & "." & Schema.NumberPlanListing.Fields.Number_Type.ToString,
-                       DirectoryNumberAvailable.TblName & "." & Schema.NumberPlanListing.Fields.Number_Type.ToString,
+                       View.DirectoryNumberAvailable.ViewNameShared & "." & Schema.NumberPlanListing.Fields.Number_Type.ToString,
                        Schema.NumberPlanRangeOverview.TblName & "." & Schema.NumberPlanRangeOverview.Fields.Number_Type.ToString
                        BuildDropDownForNumberPlanNumberType(dCol)
                        hasDto = True
 
-                   Case User.TblName & "." & User.Fields.SupervisorGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, User.TblName, User.Fields.ID.ToString, User.Fields.First_Name.ToString, User.Fields.Last_Name.ToString, User.Fields.LoginName.ToString)
+                   Case User.TblName & "." & User.Fields.SubscriberManagerGUID.ToString
+                       BuildDbDropDown(dCol.ColumnName, User.TblName, User.Fields.GUID.ToString, User.Fields.First_Name.ToString, User.Fields.Last_Name.ToString, User.Fields.User_Name.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        dCol.Caption = "Supervisor User"
                        hasDto = True
@@ -162,7 +162,7 @@ Public Class DropDowns
 
                        Display.Properties.ColumnIsDropdown(dCol) = True
 
-                   Case View.FkmFeatures.ViewNameShared & "." & View.FkmFeatures.Fields.FeatureCode.ToString
+                   Case View.FkmFeatures.ViewNameShared & "." & View.FkmFeatures.Fields.FeatureCodeFeatureGUID.ToString
                        If customDropDownSearchGroup IsNot Nothing Then
                            BuildSwitchFeatureCodeDropDown(dCol.ColumnName, customDropDownSearchGroup)
                        Else
@@ -177,35 +177,35 @@ Public Class DropDowns
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case "Site." & Schema.Site.Fields.LevelNumber.ToString
-                       BuildDbDropDown(dCol.ColumnName, Schema.SiteLevel.TblName, Schema.SiteLevel.Fields.LevelGUID.ToString, Schema.SiteLevel.Fields.Level_Name.ToString)
+                   Case "Site." & Schema.Site.Fields.Site_Level.ToString
+                       BuildDbDropDown(dCol.ColumnName, Schema.SiteLevel.TblName, Schema.SiteLevel.Fields.GUID.ToString, Schema.SiteLevel.Fields.Level_Name.ToString)
                        Display.Properties.ColumnReadOnly(dCol) = True
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
                    Case "DirecotyLine.SwitchGUID", "DirectoryLine.SwitchGUID"
-                       BuildDbDropDown(dCol.ColumnName, Switch.TblName, Switch.Fields.GUID.ToString, Switch.Fields.Switch_Name.ToString)
+                       BuildDbDropDown(dCol.ColumnName, Schema.Switch.TblName, Schema.Switch.Fields.GUID.ToString, Schema.Switch.Fields.Switch_Name.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case SwitchScriptAssociation.TblName & "." & SwitchScriptAssociation.Fields.RunFromWorkCenterGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, WorkCenter.TblName, WorkCenter.Fields.GUID.ToString, WorkCenter.Fields.WorkCenterName.ToString)
+                   Case View.SwitchScriptAssociation.ViewNameShared & "." & View.SwitchScriptAssociation.Fields.RunFromWorkCenterGUID.ToString
+                       BuildDbDropDown(dCol.ColumnName, Schema.WorkCenter.TblName, Schema.WorkCenter.Fields.GUID.ToString, Schema.WorkCenter.Fields.WorkCenterName.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
                    Case Schema.Site.TblName & "." & Schema.Site.Fields.Site.ToString
-                       BuildDbDropDown(dCol.ColumnName, Schema.Site.TblName, Schema.Site.Fields.GUID.ToString, Schema.Site.Fields.CapCode.ToString)
+                       BuildDbDropDown(dCol.ColumnName, Schema.Site.TblName, Schema.Site.Fields.GUID.ToString, Schema.Site.Fields.Site_Code.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        Display.Properties.ColumnReadOnly(dCol) = True
                        hasDto = True
 
-                   Case Schema.SetTypeBySwitchType.TblName & "." & Schema.SetTypeBySwitchType.Fields.ModuleSizeGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, Schema.ExpansionModule.TblName, Schema.ExpansionModule.Fields.GUID.ToString, Schema.ExpansionModule.Fields.ModuleSize.ToString)
+                   Case Schema.SetTypeBySwitchType.TblName & "." & Schema.SetTypeBySwitchType.Fields.ExpansionModuleGUID.ToString
+                       BuildDbDropDown(dCol.ColumnName, Schema.ExpansionModule.TblName, Schema.ExpansionModule.Fields.GUID.ToString, Schema.ExpansionModule.Fields.Expansion_Module.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case Schema.SetType.TblName & "." & Schema.SetType.Fields.SetTypeGUID.ToString
-                       BuildDbDropDown_Add_Search(dCol.ColumnName, Schema.SetType.TblName, Schema.SetType.Fields.GUID.ToString, String.Empty, Nothing, Schema.SetType.Fields.Description.ToString)
+                   Case Schema.SetType.TblName & "." & Schema.SetType.Fields.GUID.ToString
+                       BuildDbDropDown_Add_Search(dCol.ColumnName, Schema.SetType.TblName, Schema.SetType.Fields.GUID.ToString, String.Empty, Nothing, Schema.SetType.Fields.Set_Type_Name.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
@@ -214,8 +214,8 @@ Public Class DropDowns
                    Case "SubscriberMain.MainSiteGUID", "SubscriberBillingAccountView.MainSiteGUID"
                        Display.Properties.ColumnIsDropdown(dCol) = False
 
-                   Case (New BillingAccountFunding).Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True),
-                       (New BillingAccountSiteAssoc).Fn(Schema.BillingAccountSiteAssoc.Fields.BillingAccountGUID, True)
+                   Case (New Schema.BillingAccountFunding).Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True),
+                       (New Schema.BillingAccountSiteAssoc).Fn(Schema.BillingAccountSiteAssoc.Fields.BillingAccountGUID, True)
                        ' These branches read p_modelState.HashTable directly, so they need a
                        ' model state.
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
@@ -243,26 +243,26 @@ Public Class DropDowns
                        End If
 
 
-                   Case Template911.TblName & "." & Template911.Fields.ExtensionLength.ToString
+                   Case Schema.Interface911.TblName & "." & Schema.Interface911.Fields.Extension_Length.ToString
                        BuildExtensionLengthDropDown(dCol.ColumnName)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
-                   Case Template911.TblName & "." & Template911.Fields.NENA.ToString
+                   Case Schema.Interface911.TblName & "." & Schema.Interface911.Fields.NENA_Format.ToString
                        BuildNENADropDown(dCol.ColumnName)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
                    Case View.WorkOrderHeader.ViewNameShared & "." & View.WorkOrderHeader.Fields.WorkFlowGUID.ToString,
-                       View.WorkOrderListView.ViewNameShared & "." & View.WorkOrderListView.Fields.WorkFlowName.ToString,
-                       WorkOrderMainWorkCenter.TblName & "." & "WorkFlowGUID"
+                       View.WorkOrderListView.ViewNameShared & "." & View.WorkOrderListView.Fields.WorkFlowGUID.ToString,
+                       View.WorkOrderMainWorkCenter.ViewNameShared & "." & "WorkFlowGUID"
                        Dim wf As New Schema.WorkFlowMain
                        BuildDbDropDown(dCol.ColumnName, wf.TableName, Schema.WorkFlowMain.Fields.GUID.ToString, Schema.WorkFlowMain.Fields.WorkFlowName.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        dCol.Caption = "Work Flow"
                        hasDto = True
 
-                   Case ImportProject.TblName & "." & ImportProject.Fields.ActionToPerform.ToString
+                   Case ImportProject.TblName & "." & ImportProject.Fields.Action.ToString
                        Dim allowedActions As String()
                        Dim actionNames As String()
 
@@ -282,7 +282,7 @@ Public Class DropDowns
                        hasDto = True
 
 
-                   Case ImportProject.TblName & "." & ImportProject.Fields.DBConnectionString.ToString
+                   Case ImportProject.TblName & "." & ImportProject.Fields.ConnString.ToString
                        ' Only the insert-update display marks the connection string as a
                        ' dropdown; no lookup table is built here.
                        If (p_displayKey = "Import.InsertUpdate") Then
@@ -292,34 +292,34 @@ Public Class DropDowns
                        End If
 
 
-                   Case View.Connectivity.ViewNameShared & "." & View.Connectivity.Fields.SegmentNumber.ToString
+                   Case View.Connectivity.ViewNameShared & "." & View.Connectivity.Fields.AssignmentGUID.ToString
                        ' Cross-connect imports get a joined Assignment, Segment and Circuit list
                        ' keyed by assignment GUID, sorted by circuit then segment number. The
                        ' entry must exist and convert to True.
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
-                           BuildDbJoinDropDown(View.Connectivity.Fields.SegmentNumber.ToString, (New Assignment).Fn(Schema.Assignment.Fields.GUID, True), {Common.Schema.Segment.Fields.SegmentNumber.ToString, Schema.Circuit.Fields.CircuitNumber.ToString}, New String() {Schema.Assignment.TblName, Common.Schema.Segment.TblName, Schema.Circuit.TblName}, {
-                               New String() {(New Assignment).Fn(Schema.Assignment.Fields.SegmentGUID, True), (New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.GUID, True)},
-                               New String() {(New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.CircuitGUID, True), (New Circuit).Fn(Schema.Circuit.Fields.GUID, True)}
+                           BuildDbJoinDropDown(View.Connectivity.Fields.AssignmentGUID.ToString, (New Common.Schema.Assignment).Fn(Schema.Assignment.Fields.GUID, True), {Common.Schema.Segment.Fields.SegmentNumber.ToString, Schema.Circuit.Fields.CircuitNumber.ToString}, New String() {Schema.Assignment.TblName, Common.Schema.Segment.TblName, Schema.Circuit.TblName}, {
+                               New String() {(New Common.Schema.Assignment).Fn(Schema.Assignment.Fields.SegmentGUID, True), (New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.GUID, True)},
+                               New String() {(New Common.Schema.Segment).Fn(Common.Schema.Segment.Fields.CircuitGUID, True), (New Schema.Circuit).Fn(Schema.Circuit.Fields.GUID, True)}
                            }, New String() {Schema.Circuit.Fields.CircuitNumber.ToString, Common.Schema.Segment.Fields.SegmentNumber.ToString}, dataValueCaption:="Segment Number")
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case View.ConnectivityTerminalList.ViewNameShared & "." & View.ConnectivityTerminalList.Fields.TermBUI.ToString
+                   Case View.ConnectivityTerminalList.ViewNameShared & "." & View.ConnectivityTerminalList.Fields.TerminalGUID.ToString
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
                            BuildDbDropDown(dCol.ColumnName, Schema.Terminal.TblName, Schema.Terminal.Fields.TerminalGUID.ToString, Schema.Terminal.Fields.BUI.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case (New EquipmentServiceItem).Fn(Schema.EquipmentServiceItem.Fields.ParentGUID, True)
+                   Case (New Schema.EquipmentServiceItem).Fn(Schema.EquipmentServiceItem.Fields.ParentGUID, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
                            BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceMain.TblName, Schema.EquipmentServiceMain.Fields.GUID.ToString, Schema.EquipmentServiceMain.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If
 
-                   Case View.ConnectivityPathList.ViewNameShared & "." & View.ConnectivityPathList.Fields.PathName.ToString
+                   Case View.ConnectivityPathList.ViewNameShared & "." & View.ConnectivityPathList.Fields.ConnectionPathGUID.ToString
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
                            BuildDbDropDown(dCol.ColumnName, Schema.ConnectionPath.TblName, Schema.ConnectionPath.Fields.ConnectionPathGUID.ToString, Schema.ConnectionPath.Fields.PathName.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
@@ -343,7 +343,7 @@ Public Class DropDowns
                            dCol.Caption = "Part Name"
                        End If
 
-                   Case (New View.EquipmentServiceItemAssignedList).Fn(EquipmentServiceAssignedItem.Fields.ItemName, True)
+                   Case (New View.EquipmentServiceItemAssignedList).Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
                            BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceItem.TblName, Schema.EquipmentServiceItem.Fields.GUID.ToString, Schema.EquipmentServiceItem.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
@@ -365,15 +365,15 @@ Public Class DropDowns
                            hasDto = True
                        End If
 
-                   Case (New BillingAccountAdjustment).Fn(Schema.BillingAccountAdjustment.Fields.BillingAccountGuid, True)
+                   Case (New Schema.BillingAccountAdjustment).Fn(Schema.BillingAccountAdjustment.Fields.BillingAccountGuid, True)
                        ' The helper checks the import-caller flag itself, so outside imports
                        ' these columns are left as they are.
                        BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
 
-                   Case (New AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.ReasonCode, True)
+                   Case (New Schema.AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.ReasonCode, True)
                        BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
 
-                   Case (New AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.Status, True)
+                   Case (New Schema.AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.Status, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
                            BuildEnumDropDown(dCol.ColumnName, GetType(Schema.BillingAccount.Status), Nothing, Nothing)
                            Display.Properties.ColumnIsDropdown(dCol) = True
@@ -438,14 +438,14 @@ Public Class DropDowns
            Dim tblColname As String = DataTable & "." & dCol.ColumnName
 
            Select Case tblColname
-               Case SubscriberMain.TblName & "." & SubscriberMain.Fields.StartName.ToString,
-                   View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.StartName.ToString,
-                   SubscriberMain.TblName & "." & SubscriberMain.Fields.EndName.ToString,
-                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.EndName.ToString,
-                    SubscriberMain.TblName & "." & SubscriberMain.Fields.UnitName.ToString,
-                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.UnitName.ToString,
-                    SubscriberMain.TblName & "." & SubscriberMain.Fields.DepartmentName.ToString,
-                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.DepartmentName.ToString
+               Case SubscriberMain.TblName & "." & SubscriberMain.Fields.Rank.ToString,
+                   View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.Rank.ToString,
+                   SubscriberMain.TblName & "." & SubscriberMain.Fields.Branch.ToString,
+                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.Branch.ToString,
+                    SubscriberMain.TblName & "." & SubscriberMain.Fields.Grade.ToString,
+                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.Grade.ToString,
+                    SubscriberMain.TblName & "." & SubscriberMain.Fields.Rate.ToString,
+                    View.SubscriberBillingAccountView.ViewNameShared & "." & View.SubscriberBillingAccountView.Fields.Rate.ToString
 
                    BuildSubSpecialDropDown(dCol.ColumnName)
                    Display.Properties.ColumnIsDropdown(dCol) = True
@@ -473,7 +473,7 @@ Public Class DropDowns
 
                dt.Columns.Add("ValueKEY", dcNumberType.DataType)
                dt.Columns.Add("DataVALUE", GetType(String))
-               dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.Available, DTO.Table.NumberPlanListing.NumberType.Available.ToString)
+               dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.DID, DTO.Table.NumberPlanListing.NumberType.DID.ToString)
                dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.NonDID, "Non-DID")
                dt.Rows.Add(DTO.Table.NumberPlanListing.NumberType.Reserved, DTO.Table.NumberPlanListing.NumberType.Reserved.ToString)
                dt.AcceptChanges()
@@ -990,7 +990,7 @@ Public Class DropDowns
                End Using
 
                If ADOMod.IsDatasetWithRows(m_DataSet) Then
-                   Using pathloader As Organization.PathLoader = New Organization.PathLoader
+                   Using pathloader As Common.Helpers.DAOCore.Organization.PathLoader = New Common.Helpers.DAOCore.Organization.PathLoader
                        For Each ddrow As DataRow In m_DataSet.Tables(0).Rows
                            Dim orgGuid As Guid = GuidHelper.ObjectToGuid(ddrow.Item(dcOrgGuid.ColumnName))
                            Dim orgRec As Helpers.DTOBasic.Organization.OrgRecord = pathloader.LoadOrgRecord(orgGuid)
@@ -1015,7 +1015,7 @@ Public Class DropDowns
                If (ds.Tables.Contains(ddTableName)) Then
                    ret = True
                Else
-                   Dim ddDef As New Organization.Dropdown
+                   Dim ddDef As New Common.Helpers.DAOCore.Organization.Dropdown
                    Dim dt = ddDef.LoadDropdown
                    dt.TableName = Display.Properties.DropDownTableName(dcOrgGuid)
                    ds.Tables.Add(dt)
@@ -1171,7 +1171,7 @@ Public Class DropDowns
                        End Try
                        If FilterBySiteTable Then
                            BuildGenericDefaultDropdown__AddWhereOrAndClause(sqlBuilder, addedWhereClause)
-                           sqlBuilder.AddRawSQLText(m_userPrivileges.SiteIDSearchText(Unique.CAIRS.Common.Schema.Site.TblName, Unique.CAIRS.Common.Schema.Site.Fields.GUID.ToString))
+                           sqlBuilder.AddRawSQLText(m_userPrivileges.SiteIDSearchText(Unique.CAIRS.Common.Schema.Site.TblName, Unique.CAIRS.Common.Schema.Site.Fields.GUID.ToString, False))
                            addedWhereClause = True
                        End If
                    Else
@@ -1183,7 +1183,7 @@ Public Class DropDowns
                        ' filter on.
                        If displaySchema.CheckForAndSetupSiteLimit Then
                            BuildGenericDefaultDropdown__AddWhereOrAndClause(sqlBuilder, addedWhereClause)
-                           sqlBuilder.AddRawSQLText(m_userPrivileges.SiteIDSearchText(relatedData.RelatedTable, displaySchema.SiteField.NameInView))
+                           sqlBuilder.AddRawSQLText(m_userPrivileges.SiteIDSearchText(relatedData.RelatedTable, displaySchema.SiteField.NameInView, False))
                            addedWhereClause = True
                        End If
                    End If
@@ -1343,7 +1343,7 @@ Public Class DropDowns
            Dim guidList As New List(Of Guid)
            Dim assignmentSchema As New Unique.CAIRS.Common.Schema.Assignment()
            Dim relatedGuid As Object
-           For Each drMain In dtMain.Select(SQLExpr(dcMain.ColumnName, "NULL", False, " IS ", True, "", True))
+           For Each drMain In dtMain.Select(ADOMod.SQLExpr(dcMain.ColumnName, "NULL", False, " IS ", True, "", True))
                relatedGuid = drMain.Item(dcMain)
                ' Null references and repeated GUIDs are dropped, so each assignment is queried
                ' once.
@@ -1443,7 +1443,7 @@ Public Class DropDowns
                        ' association table. That billed assignment's UniqueID then becomes the
                        ' caption.
                        Dim prikey As Object = baseDao.ExecuteScalarByRecord(m_daoHelper, BilledAssignmentSetMainAssoc.TblName,
-                                                                            BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID.ToString, relatedGuid, BilledAssignmentSetMainAssoc.Fields.SetGUID.ToString)
+                                                                            BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID.ToString, relatedGuid, BilledAssignmentSetMainAssoc.Fields.SetMainGUID.ToString)
                        drDropDown.Item("DataVALUE") = CStr(baseDao.ExecuteScalarByRecord(m_daoHelper,
                                                       Schema.BilledAssignment.TblName,
                                                       Schema.BilledAssignment.Fields.UniqueID.ToString,
@@ -1815,8 +1815,8 @@ Public Class DropDowns
            sqlBuilder.AddRawSQLText(unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.Account_Number) & " as DataVALUE ")
            sqlBuilder.AddRawSQLText(" FROM " & unassignedBillingAccounts.ViewName)
            ' Lists the subscriber's own accounts plus the accounts with no subscriber.
-           sqlBuilder.AddRawSQLText(" WHERE (" & unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.SubGUID) & " = '" & subGUID.ToString & "' OR ")
-           sqlBuilder.AddRawSQLText(unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.SubGUID) & " IS NULL )")
+           sqlBuilder.AddRawSQLText(" WHERE (" & unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.SubscriberGUID) & " = '" & subGUID.ToString & "' OR ")
+           sqlBuilder.AddRawSQLText(unassignedBillingAccounts.Fn(View.UnassignedSubBillingAccounts.Fields.SubscriberGUID) & " IS NULL )")
 
            ddName = "DropDown_" & p_colname
            dataAdapter.SelectCommand = sqlBuilder.BuildDbCommand(True)
@@ -1888,29 +1888,29 @@ Public Class DropDowns
 
                ' Each case lists the column's distinct existing values, sorted. A column name
                ' that matches no case leaves the query empty.
-               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.StartName)
-                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.StartName) & " as ValueKEY, ")
-                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.StartName) & " as DataVALUE ")
+               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rank)
+                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rank) & " as ValueKEY, ")
+                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rank) & " as DataVALUE ")
                    sqlBuilder.AddRawSQLText("From " & sub_main.TableName)
-                   sqlBuilder.AddRawSQLText(" ORDER  BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.StartName))
+                   sqlBuilder.AddRawSQLText(" ORDER  BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rank))
 
-               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.EndName)
-                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.EndName) & " as ValueKEY, ")
-                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.EndName) & " as DataVALUE ")
+               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Branch)
+                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Branch) & " as ValueKEY, ")
+                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Branch) & " as DataVALUE ")
                    sqlBuilder.AddRawSQLText("From " & sub_main.TableName)
-                   sqlBuilder.AddRawSQLText(" ORDER BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.EndName))
+                   sqlBuilder.AddRawSQLText(" ORDER BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Branch))
 
-               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.UnitName)
-                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.UnitName) & " as ValueKEY, ")
-                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.UnitName) & " as DataVALUE ")
+               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Grade)
+                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Grade) & " as ValueKEY, ")
+                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Grade) & " as DataVALUE ")
                    sqlBuilder.AddRawSQLText("From " & sub_main.TableName)
-                   sqlBuilder.AddRawSQLText(" ORDER BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.UnitName))
+                   sqlBuilder.AddRawSQLText(" ORDER BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Grade))
 
-               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.DepartmentName)
-                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.DepartmentName) & " as ValueKEY, ")
-                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.DepartmentName) & " as DataVALUE ")
+               Case sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rate)
+                   sqlBuilder.AddRawSQLText("SELECT DISTINCT " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rate) & " as ValueKEY, ")
+                   sqlBuilder.AddRawSQLText(sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rate) & " as DataVALUE ")
                    sqlBuilder.AddRawSQLText("From " & sub_main.TableName)
-                   sqlBuilder.AddRawSQLText(" ORDER BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.DepartmentName))
+                   sqlBuilder.AddRawSQLText(" ORDER BY " & sub_main.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Rate))
            End Select
 
            ddName = "DropDown_" & p_colname
@@ -1994,13 +1994,13 @@ Public Class DropDowns
            Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
            Dim dataAdapter As System.Data.Common.DbDataAdapter = m_daoHelper.DB.GetDataAdapter()
            sqlBuilder.AddRawSQLText("SELECT ")
-           sqlBuilder.AddRawSQLText((New Assignment).Fn(Schema.Assignment.Fields.GUID, True))
+           sqlBuilder.AddRawSQLText((New Common.Schema.Assignment).Fn(Schema.Assignment.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" AS ValueKEY")
            sqlBuilder.AddRawSQLText(",")
-           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.Joined911Number.ToString)
+           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.Directory_Number.ToString)
            sqlBuilder.AddRawSQLText(" AS DataVALUE")
            sqlBuilder.AddRawSQLText(",")
-           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.PortDetail.Fields.Value.ToString)
+           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.PortDetail.Fields.Port_Name.ToString)
            sqlBuilder.AddRawSQLText(" FROM ")
            sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.Assignment.TblName)
            ' Inner joins keep only assignments whose set has a primary number and a SetMain row.
@@ -2008,13 +2008,13 @@ Public Class DropDowns
            sqlBuilder.AddRawSQLText(" INNER JOIN ")
            sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.ViewNameShared)
            sqlBuilder.AddRawSQLText(" ON ")
-           sqlBuilder.AddRawSQLText((New Assignment).Fn(Schema.Assignment.Fields.SetGUID, True))
+           sqlBuilder.AddRawSQLText((New Common.Schema.Assignment).Fn(Schema.Assignment.Fields.SetGUID, True))
            sqlBuilder.AddRawSQLText("=")
-           sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet).Fn(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.SetGUID, True))
+           sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet).Fn(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" INNER JOIN ")
            sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.SetMain.TblName)
            sqlBuilder.AddRawSQLText(" ON ")
-           sqlBuilder.AddRawSQLText((New Assignment).Fn(Schema.Assignment.Fields.SetGUID, True))
+           sqlBuilder.AddRawSQLText((New Common.Schema.Assignment).Fn(Schema.Assignment.Fields.SetGUID, True))
            sqlBuilder.AddRawSQLText("=")
            sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.SetMain).Fn(Unique.CAIRS.Common.Schema.SetMain.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" LEFT JOIN ")
@@ -2022,9 +2022,9 @@ Public Class DropDowns
            sqlBuilder.AddRawSQLText(" ON ")
            sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.SetMain).Fn(Unique.CAIRS.Common.Schema.SetMain.Fields.PortDetailGUID, True))
            sqlBuilder.AddRawSQLText("=")
-           sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.PortDetail).Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortDetailGUID, True))
+           sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.PortDetail).Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" ORDER BY ")
-           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.Joined911Number.ToString)
+           sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.View.PrimaryNumberOnSet.Fields.Directory_Number.ToString)
 
            Dim dbCommand As System.Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
 

@@ -49,7 +49,7 @@ Public Class EquipmentServiceAssignedItem
         newDAOHelper.PrimarySortField = Schema.EquipmentServiceAssignedItem.Fields.ENABLED.ToString() & " DESC"
         newDAOHelper.SourceSchema = New Schema.EquipmentServiceAssignedItem
         ' Assigned items are children of a billed assignment through this field.
-        newDAOHelper.ParentGuidFieldName = Schema.EquipmentServiceAssignedItem.Fields.BILLED_ASSIGNMENT_RECORD_GUID.ToString()
+        newDAOHelper.ParentGuidFieldName = Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID.ToString()
 
         newDAOHelper.Displays.InsertUpdate = "EquipmentServiceAssignedItem.List"
 
@@ -246,22 +246,22 @@ Public Class EquipmentServiceAssignedItem
 
         ' The return policy and inventory policy columns are shown for imports.
         Display.Properties.ColumnVisible(dtEquipAssigned.Columns(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.RETURN_POLICY.ToString()), True) = True
-        Display.Properties.ColumnVisible(dtEquipAssigned.Columns(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BILLABLE_COST_TYPE_INVENTORY_POLICY.ToString()), True) = True
+        Display.Properties.ColumnVisible(dtEquipAssigned.Columns(Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Inventory_Policy.ToString()), True) = True
 
         schemaBAS = New Schema.BilledAssignment
         schemaEQIAS = New Schema.EquipmentServiceAssignedItem
 
-        With dtEquipAssigned.Columns(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BILLED_ASSIGNMENT_RECORD_GUID))
+        With dtEquipAssigned.Columns(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID))
             ' The billed assignment GUID column is shown under the billed assignment name caption,
             ' because it is displayed as a dropdown.
             .Caption = Utilities.StringManip.FormatVariableNameForDisplay(schemaBAS.Fn(Schema.BilledAssignment.Fields.Name))
         End With
 
-        CAIRS.Common.Display.Properties.ColumnIsDropdown(dtEquipAssigned.Columns(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BILLED_ASSIGNMENT_RECORD_GUID))) = True
+        CAIRS.Common.Display.Properties.ColumnIsDropdown(dtEquipAssigned.Columns(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID))) = True
 
         ' This empty dropdown table uses the ValueKEY and DataVALUE column names that every
         ' dropdown table in this class uses.
-        dropDownTable = New DataTable(CAIRS.Common.Display.Properties.DropDownTableName(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BILLED_ASSIGNMENT_RECORD_GUID)))
+        dropDownTable = New DataTable(CAIRS.Common.Display.Properties.DropDownTableName(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID)))
 
         dropDownTable.Columns.Add("ValueKEY")
         dropDownTable.Columns.Add("DataVALUE")
@@ -355,7 +355,7 @@ Public Class EquipmentServiceAssignedItem
     End Sub
 
     Private Sub SetBillableCostTypeNameCaption(ByVal p_modelState As Utilities.ModelState)
-        Dim keyname As String = Common.Schema.EquipmentServiceType.Fields.IS_SERVICE.ToString()
+        Dim keyname As String = Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString()
 
         Dim isService As Boolean?
 
@@ -580,7 +580,7 @@ Public Class EquipmentServiceAssignedItem
 
         If billTypeGuid = Guid.Empty Then
             Dim dt = ds.Tables(0)
-            Dim dcBilledAssignmentGUID As DataColumn = dt.Columns(Common.Schema.EquipmentServiceAssignedItem.Fields.BILLED_ASSIGNMENT_RECORD_GUID.ToString())
+            Dim dcBilledAssignmentGUID As DataColumn = dt.Columns(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID.ToString())
             Dim oldBillTypeGuid As Guid = Guid.Empty
 
             For Each dr As DataRow In dt.Rows
@@ -613,10 +613,10 @@ Public Class EquipmentServiceAssignedItem
 
         'Get the value and name tables.
         If m_DynamicBilling Then
-            valTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMainDynamic.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name), billedAssnGUID)
+            valTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMainDynamic.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name), billedAssnGUID)
             namTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMainDynamic.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE), billedAssnGUID)
         Else
-            valTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMain.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name), billedAssnGUID)
+            valTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMain.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name), billedAssnGUID)
             namTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMain.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE), billedAssnGUID)
         End If
 
@@ -629,11 +629,11 @@ Public Class EquipmentServiceAssignedItem
         End If
         ' The caption is set before the rename. Once set explicitly, a caption no longer follows
         ' ColumnName.
-        valTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name)).Caption = dropDownTextCaption
-        valTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name)).ColumnName = "DataVALUE"
+        valTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name)).Caption = dropDownTextCaption
+        valTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name)).ColumnName = "DataVALUE"
 
         ' when editing a cell, for unit name, set the caption to DataValue
-        namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name)).ColumnName = dropDownTextCaption
+        namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name)).ColumnName = dropDownTextCaption
         Dim dropDownValueCaption As String = Replace(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE.ToString(), "_", Space(1))
         'when editing a cell, for unit of measure set the caption to DataValue.
         namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE)).Caption = dropDownValueCaption
@@ -659,10 +659,10 @@ Public Class EquipmentServiceAssignedItem
         Dim qryField2 As String
 
         'Set the other field.
-        If whichField = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name) Then
+        If whichField = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name) Then
             qryField2 = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE)
         Else
-            qryField2 = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Name)
+            qryField2 = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name)
         End If
 
         'Create the query.
@@ -703,7 +703,7 @@ Public Class EquipmentServiceAssignedItem
 
         If billTypeGuid = Guid.Empty Then
             Dim dt = ds.Tables(0)
-            Dim dc As DataColumn = dt.Columns(Common.Schema.EquipmentServiceAssignedItem.Fields.BILLED_ASSIGNMENT_RECORD_GUID.ToString())
+            Dim dc As DataColumn = dt.Columns(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID.ToString())
             Dim oldBillTypeGuid As Guid = Guid.Empty
 
             For Each dr As DataRow In dt.Rows
@@ -981,7 +981,7 @@ Public Class EquipmentServiceAssignedItem
             For Each dr As DataRow In dt.Rows
                 ' The two policy columns must be present and numeric in each row, because CByte
                 ' converts them directly.
-                Dim policy As Schema.EquipmentServiceType.InventoryPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BILLABLE_COST_TYPE_INVENTORY_POLICY))), Schema.EquipmentServiceType.InventoryPolicy)
+                Dim policy As Schema.EquipmentServiceType.InventoryPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.Inventory_Policy))), Schema.EquipmentServiceType.InventoryPolicy)
                 Dim returnPolicy As DTO.Table.EquipmentServiceMain.ReturnPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.RETURN_POLICY))), DTO.Table.EquipmentServiceMain.ReturnPolicy)
                 Dim installDate As Object = dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.INSTALL_DATE))
 
@@ -1268,7 +1268,7 @@ Public Class EquipmentServiceAssignedItem
 
         command.AddSelectClause()
         command.AddTopClause(1)
-        command.AddRawSQLText(schBillCostView.Fn(Schema.View.BaseEquipmentAndServicesBelowSafetyStockLevel.Fields.TotalQuantityAvailable))
+        command.AddRawSQLText(schBillCostView.Fn(Schema.View.BaseEquipmentAndServicesBelowSafetyStockLevel.Fields.Total_Quantity_Available))
         command.AddFromClause()
         command.AddRawSQLText(schBillCostView.ViewName)
         command.AddWhereClause()
@@ -1612,7 +1612,7 @@ Public Class EquipmentServiceAssignedItem
         tbl = MyBase.DoSelectWithoutDisplay(numberPlan.TableName, searchItem, True, Nothing, 0, "*", Nothing, False)
 
         If tbl.Rows.Count > 0 Then
-            Return tbl.Rows(0)(numberPlan.Fn(Schema.NumberPlanListing.Fields.DirectoryNumber)).ToString()
+            Return tbl.Rows(0)(numberPlan.Fn(Schema.NumberPlanListing.Fields.Directory_Number)).ToString()
         Else
             Return String.Empty
         End If

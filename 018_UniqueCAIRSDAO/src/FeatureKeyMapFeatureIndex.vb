@@ -70,7 +70,7 @@ Public Class FeatureKeyMapFeatureIndex
             searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Category.ToString, "=", DTO.Table.SwitchFeatureCode.FeatureCategory.FKM_FEATURE, DbType.Byte))
 
             'By default sort our features by Feature code unless we have an override with field defined in the query string
-            Dim orderClause As String = DoList_OrderByClause(modState, "ORDER BY " & CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureCode.ToString)
+            Dim orderClause As String = DoList_OrderByClause(modState, "ORDER BY " & CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureCodeFeatureGUID.ToString)
             Dim retDS As DataSet
             ' The parent filter goes in its own group, separate from the switch type and
             ' category group, so a search re-issued from the child list keeps it.
@@ -182,7 +182,7 @@ Public Class FeatureKeyMapFeatureIndex
                 "=", hostGuid, DbType.Guid)
 
             'By default sort our features by Feature code unless we have an override with field defined in the query string
-            Dim orderClause As String = DoList_OrderByClause(modelState, "ORDER BY " & CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureCode.ToString)
+            Dim orderClause As String = DoList_OrderByClause(modelState, "ORDER BY " & CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureCodeFeatureGUID.ToString)
             Dim retDS As DataSet
 
             retDS = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", privs, item, orderClause, modelState)

@@ -35,7 +35,7 @@ Public Class GeneralTask
       Dim BilledAssociation As New CairsSchema.BilledAssignmentGeneralTaskAssoc
       .BilledAssignmentAssocSchema = BilledAssociation
       ' Billed assignments identify a general task by its order number and site.
-      .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, False)
+      .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, False)
       .BilledAssignmentSiteNameField = schema.Fn(CairsSchema.GeneralTaskMain.Fields.SiteGUID, False)
     End With
     Return HelperSettings
@@ -96,13 +96,13 @@ Public Class GeneralTask
                     ({23} IS NULL)) AS {24} ON {25} = {26}
 
         WHERE ", _
-    schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.ExternalOrderGuid, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.SiteGUID, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, True), _
+    schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.ExternalOrderGuid, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.SiteGUID, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, True), _
     schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.AssociatedOrderNumber, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.AssociatedSite, True), schema.ActiveAccounts_AccountGuid, schema.AccountGuid, _
     schema.generalTaskMain.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBillingAcctGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.BillingAcctGUID, True), schema.AccountGuid _
     , schema.BilledAss.TableName, schema.BilledAssAccnt.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssignmentGUID, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssBAGuid, True) _
      , schema.BillingAccount.TableName, schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssBillAfterGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.BillingAcctGUID, True), schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBAType, True), Convert.ToInt32(BilledAssignmentType.CustomerBilling) _
      , schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBAType, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssEntityGuid, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctAverable, True) _
-     , schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssCustRequestServDate, True), schema.ActiveAccounts, schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, True), schema.ActiveAccountsItem_Number_or_Name))
+     , schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssCustRequestServDate, True), schema.ActiveAccounts, schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, True), schema.ActiveAccountsItem_Number_or_Name))
     ' Only tasks whose external order matches the GUID in the model state are listed. That value
     ' is sent as a parameter.
     cmdBuilder.AddSQLExpression(schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.ExternalOrderGuid, True), "=", _
@@ -145,10 +145,10 @@ Public Class GeneralTask
     ' Each row with an empty order number or the placeholder "Automatic By Setting" gets its own
     ' generated number. Rows that already carry a number keep it.
     For Each row In primaryDataTable.Rows
-      Dim primaryValue As String = StringManip.ObjectToString(row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, False)))
+      Dim primaryValue As String = StringManip.ObjectToString(row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, False)))
       If primaryValue = String.Empty OrElse primaryValue = "Automatic By Setting" Then
         Dim generateNumber As String = StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.GeneralTask)
-        row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.OrderNumber, False)) = generateNumber
+        row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, False)) = generateNumber
       End If
 
     Next

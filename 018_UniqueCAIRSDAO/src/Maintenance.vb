@@ -249,7 +249,7 @@ Public Class Maintenance
     End Sub
 
     Private Sub Do_GetServiceManagerRecordByName(p_modelState As ModelState)
-        Dim subName As String = p_modelState.HashTable(Schema.ServiceManagerConfiguration.Fields.ServiceName.ToString).ToString
+        Dim subName As String = p_modelState.HashTable(Schema.ServiceManagerConfiguration.Fields.Service_Action_Name.ToString).ToString
         p_modelState.HashTable("CustomDTOValue") = Common.Helpers.DAOCore.CESServiceManager.StandardActions.LoadServiceByName(subName)
     End Sub
 
@@ -264,7 +264,7 @@ Public Class Maintenance
         Dim userGuid As Guid = m_UserPrivs.UserGUID
         Dim securityMonitorGUID As Guid = m_UserPrivs.SecurityMonitorGUID
 
-        Dim sMonGuidSearch As New Unique.Utilities.Search.Item(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.SecurityMonitor_GUID), "=", securityMonitorGUID, DbType.Guid)
+        Dim sMonGuidSearch As New Unique.Utilities.Search.Item(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.GUID), "=", securityMonitorGUID, DbType.Guid)
         Dim dtSecurityMonitor As DataTable = MyBase.DoSelectWithoutDisplay(scmRef.TableName, sMonGuidSearch, True, Nothing, 0, "*")
 
         Dim clientComputerName As String = "Unknown"
@@ -300,21 +300,21 @@ Public Class Maintenance
 
             'if none have the same guid then we need to: (b) add the new Security Monitor userGuid record
             Dim newRow As DataRow = dtSecurityMonitor.NewRow
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.SecurityMonitor_GUID)) = securityMonitorGUID
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.GUID)) = securityMonitorGUID
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Computer_Name)) = clientComputerName
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.First_Name)) = m_UserPrivs.CoreUser.FirstName
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Latest_Heartbeat_TimeStamp)) = currentTimeStamp
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Heartbeat)) = currentTimeStamp
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.IP_Address)) = clientComputerIp
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Last_Name)) = m_UserPrivs.CoreUser.LastName
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.First_Heartbeat_TimeStamp)) = currentTimeStamp
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Log_In_Time)) = currentTimeStamp
             newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.User_Guid)) = userGuid
-            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.NamespaceId)) = "cairs"
+            newRow(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.System)) = "cairs"
             dtSecurityMonitor.Rows.Add(newRow)
         Else
-            dtSecurityMonitor.Rows(0)(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Latest_Heartbeat_TimeStamp)) = currentTimeStamp 'update the time stamp to be the current datetime
+            dtSecurityMonitor.Rows(0)(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Heartbeat)) = currentTimeStamp 'update the time stamp to be the current datetime
             If p_modelState.HashTable.Contains("LoggingIn_SecurityMonitorUpdate") Then
                 'only if this is login activity then update the first timestamp...
-                dtSecurityMonitor.Rows(0)(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.First_Heartbeat_TimeStamp)) = currentTimeStamp
+                dtSecurityMonitor.Rows(0)(scmRef.Fn(Common.Schema.SecurityMonitor.Fields.Log_In_Time)) = currentTimeStamp
             End If
         End If
 
@@ -334,7 +334,7 @@ Public Class Maintenance
 
     Private Sub DoUnlockRecord(ByVal p_modelState As Utilities.ModelState)
         Dim recordGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
-        If recordGuid = Guid.Empty Then
+        If recordGuid = Global.System.Guid.Empty Then
             'A bypass of the custom system settings edit locking process will bypass this unlock process.
             Exit Sub
         End If
@@ -408,13 +408,13 @@ Public Class Maintenance
         sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.ParentGUID, True) & ", ")
         sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Level, True) & ", ")
         sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Name, True) & ", ")
-        sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.AccountConsolidatedGUID, True) & " AS BillingAccountGUID , ")
-        sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.AccountName, True))
+        sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.GUID, True) & " AS BillingAccountGUID , ")
+        sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.Account_Number, True))
 
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID), schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.OrgGUID)))
 
-        If Not m_UserPrivs.SupervisingManagerGUID Is Nothing AndAlso m_UserPrivs.SupervisingManagerGUID = Guid.Empty Then
+        If Not m_UserPrivs.SupervisingManagerGUID Is Nothing AndAlso m_UserPrivs.SupervisingManagerGUID = Global.System.Guid.Empty Then
             sqlBuilder.AddRawSQLText(" WHERE ")
             sqlBuilder.AddSQLExpression(schAccount.Fn(View.BaseAccountConsolidation.Fields.TCOGuid, True), "=", tcoGuid, DbType.Guid)
         Else
@@ -423,7 +423,7 @@ Public Class Maintenance
                 orgGroup.AddGroupToSearch(m_UserPrivs.LimitByOrgAddSearch(schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID)))
             End If
             If m_UserPrivs.IsLimitedByAccount Then
-                orgGroup.AddGroupToSearch(m_UserPrivs.LimitByAccountAddSearch(schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.AccountConsolidatedGUID)))
+                orgGroup.AddGroupToSearch(m_UserPrivs.LimitByAccountAddSearch(schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.GUID)))
             End If
             'Add the resulting org search to the full sql for the query.  Use a "StartNew" flag to track whether the WHERE clause was added already....
             Dim bStartNew As Boolean = True
@@ -494,7 +494,7 @@ Public Class Maintenance
 
         Dim dbHelper As New DAOHelper()
         Dim sqlParentGuid As Guid
-        If levelLoadType = StateItems.OrganizationManager.LoadType.ByLevel Then
+        If levelLoadType = StateItems.OrganizationManager.LoadType.Peer Then
             sqlParentGuid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(dbHelper, "OrgData", OrgData.Fields.ParentGUID.ToString, primaryOrgGuid, "GUID", False))
         Else
             sqlParentGuid = primaryOrgGuid
@@ -516,7 +516,7 @@ Public Class Maintenance
         'If the GrandParent is blank, then, no children can be accessed
         Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         Dim gnpCriteria As Utilities.Search.Item
-        If sqlParentGuid = Guid.Empty Then
+        If sqlParentGuid = Global.System.Guid.Empty Then
             gnpCriteria = New Utilities.Search.Item(parentFld, " IS ", DBNull.Value, DbType.Guid)
             searchGroup.AddItemToSearch(gnpCriteria)
         Else
@@ -537,7 +537,7 @@ Public Class Maintenance
             Next
             If Not activeParent Is Nothing Then
                 Dim newNewNumber As Byte = CType(activeParent.Item(levelColumn), Byte)
-                If levelLoadType = StateItems.OrganizationManager.LoadType.ByChildren Then
+                If levelLoadType = StateItems.OrganizationManager.LoadType.Child Then
                     newNewNumber = CByte(newNewNumber + 1)
                 End If
                 searchGroup.AddItemToSearch(New Utilities.Search.Item(levelOrderFld, "=", newNewNumber, DbType.Byte))
@@ -591,17 +591,17 @@ Public Class Maintenance
         Dim originalTable As DataTable = helperDao.FillDataTable(dbCmd, schOrg.ViewName, True, False)
         Dim parentGuidColumn As Integer = originalTable.Columns(schOrg.Fn(View.OrganizationSearch.Fields.OrgData_strParent_Name)).Ordinal
         Dim nextDataTable As DataTable = originalTable
-        While primaryOrgGuid <> Guid.Empty
+        While primaryOrgGuid <> Global.System.Guid.Empty
             If nextDataTable.Rows.Count = 0 Then Exit While
             primaryOrgGuid = GuidHelper.ObjectToGuid(nextDataTable.Rows(0)(parentGuidColumn))
-            If primaryOrgGuid = Guid.Empty Then Exit While
+            If primaryOrgGuid = Global.System.Guid.Empty Then Exit While
             dbCmd.Parameters(0).Value = primaryOrgGuid
             Dim tmpDataTable As DataTable = helperDao.FillDataTable(dbCmd, schOrg.ViewName, False, False)
             If Not tmpDataTable Is Nothing AndAlso tmpDataTable.Rows.Count > 0 Then
                 originalTable.ImportRow(tmpDataTable.Rows(0))
                 nextDataTable = tmpDataTable
             Else
-                primaryOrgGuid = Guid.Empty
+                primaryOrgGuid = Global.System.Guid.Empty
             End If
         End While
 
@@ -640,10 +640,10 @@ Public Class Maintenance
         Dim dt As DataTable = CType(p_modelState.HashTable("DataTable"), DataTable)
         If dt.Rows.Count = 0 Then Exit Sub 'No action necessary
 
-        Dim nameCol As String = BaseDisplayCustomization.Fields.NameOfControl.ToString
-        Dim userGuidCol As String = UserDisplayCustomization.AdditionalFields.CustomizingUser.ToString
+        Dim nameCol As String = BaseDisplayCustomization.Fields.DisplayKey.ToString
+        Dim userGuidCol As String = UserDisplayCustomization.AdditionalFields.UserGUID.ToString
         Dim nameColIndex As Integer = dt.Columns(nameCol).Ordinal
-        Dim userCol As Integer = dt.Columns(UserDisplayCustomization.AdditionalFields.CustomizingUser.ToString).Ordinal
+        Dim userCol As Integer = dt.Columns(UserDisplayCustomization.AdditionalFields.UserGUID.ToString).Ordinal
 
         For Each dr As DataRow In dt.Rows
             dr.Item(userCol) = m_UserPrivs.UserGUID
@@ -704,7 +704,7 @@ Public Class Maintenance
         Dim strWhere As String
         Dim strCondition As String
         strCondition = String.Empty
-        Dim parentGUID As Guid = Guid.Empty
+        Dim parentGUID As Guid = Global.System.Guid.Empty
         Dim showRootOrganizations As Boolean = False
 
         If p_modelState.HashTable.Contains("Parent_GUID") Then
@@ -714,19 +714,19 @@ Public Class Maintenance
             userOrgLevel = CType(p_modelState.HashTable(schOrg.Fn(OrgData.Fields.Level)), Integer)
         End If
 
-        If parentGUID <> Guid.Empty Then
+        If parentGUID <> Global.System.Guid.Empty Then
             strWhere = " WHERE " & schOrg.Fn(OrgData.Fields.ParentGUID) & " ='" & parentGUID.ToString & "'"
-        ElseIf userOrgLevel = 0 OrElse clientPortalOrgDirection = SysSettings.SubscriberPortal.OrgDataDirection.None Then
+        ElseIf userOrgLevel = 0 OrElse clientPortalOrgDirection = Common.SysSettings.SubscriberPortal.OrgDataDirection.None Then
             strWhere = String.Empty
         Else
             Select Case clientPortalOrgDirection
-                Case SysSettings.SubscriberPortal.OrgDataDirection.UpAndDown
+                Case Common.SysSettings.SubscriberPortal.OrgDataDirection.UpAndDown
                     strCondition = " >= "
-                Case SysSettings.SubscriberPortal.OrgDataDirection.Up
+                Case Common.SysSettings.SubscriberPortal.OrgDataDirection.Up
                     strCondition = " <= "
-                Case SysSettings.SubscriberPortal.OrgDataDirection.Down
+                Case Common.SysSettings.SubscriberPortal.OrgDataDirection.Down
                     strCondition = " = "
-                Case SysSettings.SubscriberPortal.OrgDataDirection.Root
+                Case Common.SysSettings.SubscriberPortal.OrgDataDirection.Root
                     userOrgLevel = 1
                     strCondition = " = "
                     showRootOrganizations = True
@@ -776,7 +776,7 @@ Public Class Maintenance
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(schSite.TableName)
         builder.AddRawSQLText(" WHERE ")
-        Dim siteInActiveFieldName As String = schSite.Fn(Schema.Site.Fields.Site_InActive)
+        Dim siteInActiveFieldName As String = schSite.Fn(Schema.Site.Fields.Hide_Site_In_Portal)
         builder.AddSQLExpression(siteInActiveFieldName, "=", False, DbType.Boolean)
         builder.AddRawSQLText(" ORDER BY ")
         builder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site))
@@ -799,9 +799,9 @@ Public Class Maintenance
         builder = New DAOHelper.DAOCommandBuilder(dbHelper)
         Dim dt As New DataTable
 
-        Dim appliedSiteFilter As Boolean = m_UserPrivs.TCOGUID.HasValue AndAlso (m_UserPrivs.TCOGUID.Value <> Guid.Empty)
+        Dim appliedSiteFilter As Boolean = m_UserPrivs.TCOGUID.HasValue AndAlso (m_UserPrivs.TCOGUID.Value <> Global.System.Guid.Empty)
 
-        Dim isInActiveFieldName As String = schSite.Fn(Schema.Site.Fields.Site_InActive)
+        Dim isInActiveFieldName As String = schSite.Fn(Schema.Site.Fields.Hide_Site_In_Portal)
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
         builder.AddRawSQLText("SELECT ")
@@ -847,11 +847,11 @@ Public Class Maintenance
 
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
-        builder.AddRawSQLText("SELECT " & schBuilding.TableName & ".*, " & schBuildingType.Fn(Schema.BuildingType.Fields.Name, True))
+        builder.AddRawSQLText("SELECT " & schBuilding.TableName & ".*, " & schBuildingType.Fn(Schema.BuildingType.Fields.Building_Type, True))
         builder.AddRawSQLText(" FROM " & schBuilding.TableName & " JOIN ")
         builder.AddRawSQLText(schBuildingType.TableName & " ON " & schBuilding.SQLJoin(Schema.Building.Fields.BuildingTypeGUID, "=", schBuildingType.Fn(Schema.BuildingType.Fields.GUID, True)))
         builder.AddRawSQLText(" WHERE ")
-        Dim typeInActiveFieldName As String = schBuildingType.Fn(Schema.BuildingType.Fields.Type_InActive)
+        Dim typeInActiveFieldName As String = schBuildingType.Fn(Schema.BuildingType.Fields.Hidden_In_Portal)
         builder.AddSQLExpression(typeInActiveFieldName, "=", False, DbType.Boolean)
         builder.AddRawSQLText(" ORDER BY ")
         builder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building_Name))
@@ -879,7 +879,7 @@ Public Class Maintenance
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.BuildingGUID))
+        builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.GUID))
         builder.AddRawSQLText(" AS ")
         builder.AddRawSQLText("ValueKEY")
         builder.AddCommaToSQLText()
@@ -889,7 +889,7 @@ Public Class Maintenance
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(schBuildingSiteView.ViewName)
         builder.AddRawSQLText(" WHERE ")
-        Dim sqlSiteGUID As String = schBuildingSiteView.Fn(View.BuildingSiteView.Fields.BuildingSiteGUID)
+        Dim sqlSiteGUID As String = schBuildingSiteView.Fn(View.BuildingSiteView.Fields.SiteGUID)
         builder.AddSQLExpression(sqlSiteGUID, "=", siteGUID, DbType.Guid)
         builder.AddRawSQLText(" ORDER BY ")
         builder.AddRawSQLText(schBuildingSiteView.Fn(View.BuildingSiteView.Fields.Building_Name))
@@ -918,7 +918,7 @@ Public Class Maintenance
         dataAdapter = dbHelper.GetAdapterWithCommandBuilder()
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Directory_Name))
+        builder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building_Name))
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(schBuilding.TableName)
         builder.AddRawSQLText(" WHERE ")
@@ -1083,9 +1083,9 @@ Public Class Maintenance
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         Dim schSitePath As New View.SitePath
 
-        Dim switchGuid As Guid = Guid.Empty
+        Dim switchGuid As Guid = Global.System.Guid.Empty
         Dim isSwitchRelated As Boolean
-        Dim dialPlanGuid As Guid = Guid.Empty
+        Dim dialPlanGuid As Guid = Global.System.Guid.Empty
         Dim isDialPlanRelated As Boolean
         Dim excludeSitePathFromSiteName As Boolean = ConvHelper.TryBoolean(SystemSettings.GetSystemSetting("Exclude_Site_Path_from_Site_Name"), False)
 
@@ -1096,7 +1096,7 @@ Public Class Maintenance
         sqlBuilder.AddRawSQLText(" AS ")
         sqlBuilder.AddRawSQLText("ValueKEY")
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(schSitePath.Fn(View.SitePath.Fields.Name, True))
+        sqlBuilder.AddRawSQLText(schSitePath.Fn(View.SitePath.Fields.Site, True))
         If excludeSitePathFromSiteName Then
             'Use the SITE Name as the "DataVALUE"
             sqlBuilder.AddRawSQLText(" AS ")
@@ -1186,9 +1186,9 @@ Public Class Maintenance
     Private Sub DoSiteTree_LoadLevelDropdownIntoSiteDataset(dbHelper As DAOHelper, dsAllowedSites As DataSet)
         Dim levelSql As DAOHelper.DAOCommandBuilder
         Dim schSiteLevel As New Schema.SiteLevel
-        levelSql = DropDowns.BuildGenericDropdownSelectSql(dbHelper, schSiteLevel.Fn(Schema.SiteLevel.Fields.Level), {schSiteLevel.Fn(Schema.SiteLevel.Fields.Level_Name)}, schSiteLevel.TableName, True)
+        levelSql = DropDowns.BuildGenericDropdownSelectSql(dbHelper, schSiteLevel.Fn(Schema.SiteLevel.Fields.Level_Name), {schSiteLevel.Fn(Schema.SiteLevel.Fields.Level_Name)}, schSiteLevel.TableName, True)
         levelSql.AddRawSQLText(" ORDER BY ")
-        levelSql.AddRawSQLText(schSiteLevel.Fn(Schema.SiteLevel.Fields.Level))
+        levelSql.AddRawSQLText(schSiteLevel.Fn(Schema.SiteLevel.Fields.Level_Name))
 
         Dim schSite As New Schema.Site
         dbHelper.FillDataset(dsAllowedSites, levelSql.BuildDbCommand(True), DropDowns.DropDownTableName(schSite.Fn(Schema.Site.Fields.Site_Level)), True)
@@ -1367,13 +1367,13 @@ Public Class Maintenance
         sqlBuilder.AddRawSQLText(" FROM ")
 
         'See if we need a database Auto Join if working with a specific Dial Plan
-        Dim dialPlanGuid As Guid = Guid.Empty
+        Dim dialPlanGuid As Guid = Global.System.Guid.Empty
         Dim isDialPlanRelated As Boolean = p_modelState.HashTable.Contains("DialPlanGUID")
 
         'Create the Auto Join Statements.
         If isDialPlanRelated Then
             dialPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
-            sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSwitchListByDialPlan.ViewName, schSwitchListByDialPlan.Fn(View.SwitchList.Fields.SwitchGUID), "NumberPlanSwitchAssociation", NumberPlanSwitchAssociation.Fields.SwitchGUID.ToString))
+            sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSwitchListByDialPlan.ViewName, schSwitchListByDialPlan.Fn(View.SwitchList.Fields.GUID), "NumberPlanSwitchAssociation", NumberPlanSwitchAssociation.Fields.SwitchGUID.ToString))
         Else
             sqlBuilder.AddRawSQLText(schSwitchListByDialPlan.ViewName)
         End If
@@ -1433,7 +1433,7 @@ Public Class Maintenance
         Dim dtSwitches As DataTable = ds.Tables("SwitchListBySite").Copy
         dtSwitches.TableName = DropDowns.DropDownTableName(dcSwitchGuid.ColumnName)
 
-        dtSwitches.Columns(Common.Schema.Switch.Fields.Name.ToString).ColumnName = "DataVALUE"
+        dtSwitches.Columns(Common.Schema.Switch.Fields.Switch_Name.ToString).ColumnName = "DataVALUE"
         dtSwitches.Columns(Common.Schema.Switch.Fields.GUID.ToString).ColumnName = "ValueKEY"
         Display.Properties.ColumnIsDropdown(dcSwitchGuid) = True
         dcSwitchGuid.Table.DataSet.Tables.Add(dtSwitches)
@@ -1503,7 +1503,7 @@ Public Class Maintenance
 
     Private Function DoWorkCenterList_LoadWorkCenterDataset(dbHelper As DAOHelper, p_modelState As ModelState) As DataSet
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
-        Dim schWorkCenter As New WorkCenter
+        Dim schWorkCenter As New Schema.WorkCenter
 
         sqlBuilder.AddRawSQLText("SELECT ")
         DoWorkCenterList_LoadWorkCenterDataset_BuildFieldList(sqlBuilder, schWorkCenter)
@@ -1513,7 +1513,7 @@ Public Class Maintenance
         'WHERE clause for the Limiting of the SQL statement...
         If Not m_UserPrivs.IsSystemAdministrator Then
             Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-            Dim searchGroupProfileWorkCenter As Utilities.Search.Group = ReturnRecordsAccessibleByPermissions_CreateSearchGroup(m_UserPrivs, New ProfileWorkCenterAssociation(), schWorkCenter.Fn(WorkCenter.Fields.GUID), True)
+            Dim searchGroupProfileWorkCenter As Utilities.Search.Group = ReturnRecordsAccessibleByPermissions_CreateSearchGroup(m_UserPrivs, New ProfileWorkCenterAssociation(), schWorkCenter.Fn(Schema.WorkCenter.Fields.GUID), True)
             searchGroup.AddGroupToSearch(searchGroupProfileWorkCenter)
             sqlBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
         End If
@@ -1527,10 +1527,10 @@ Public Class Maintenance
         Return dsWorkCenterDs
     End Function
 
-    Private Sub DoWorkCenterList_LoadWorkCenterDataset_BuildFieldList(sqlBuilder As DAOHelper.DAOCommandBuilder, schWorkCenter As WorkCenter)
-        sqlBuilder.AddRawSQLText(schWorkCenter.Fn(WorkCenter.Fields.GUID))
+    Private Sub DoWorkCenterList_LoadWorkCenterDataset_BuildFieldList(sqlBuilder As DAOHelper.DAOCommandBuilder, schWorkCenter As Schema.WorkCenter)
+        sqlBuilder.AddRawSQLText(schWorkCenter.Fn(Schema.WorkCenter.Fields.GUID))
         sqlBuilder.AddRawSQLText(",")
-        sqlBuilder.AddRawSQLText(schWorkCenter.Fn(WorkCenter.Fields.Name))
+        sqlBuilder.AddRawSQLText(schWorkCenter.Fn(Schema.WorkCenter.Fields.Name))
     End Sub
 
     Private Sub Do_Login(ByVal p_modelState As Utilities.ModelState)
@@ -1539,7 +1539,7 @@ Public Class Maintenance
         Dim dbHelper As New DAOHelper
         subDS.Tables.Add(DAOHelper.StandardData.GetTableFromSchema(dbHelper, New MenuCustomization, Nothing).Copy)
         subDS.Tables.Add(DAOHelper.StandardData.GetTableFromSchema(dbHelper, New ActionCustomization, Nothing).Copy)
-        m_UserPrivs.SecurityMonitorGUID = Guid.NewGuid
+        m_UserPrivs.SecurityMonitorGUID = Global.System.Guid.NewGuid
         'Make sure that a full name is set for this user.
         'This field is used by the Security Monitor.
         m_UserPrivs.FullName = GetUserFullName(m_UserPrivs.UserGUID)
@@ -1583,14 +1583,14 @@ Public Class Maintenance
         DoReleasePushEventListener(p_modelState)
     End Sub
     Private Sub Do_CleanupOldLockingRecordsByUserAndMacAddress()
-        Dim schRecordLocking As Schema.RecordLocking = New RecordLocking
+        Dim schRecordLocking As Schema.RecordLocking = New Schema.RecordLocking
         Dim userGuid As Guid = m_UserPrivs.UserGUID
         Dim macAddress As String = Numbers.MacAddresses
         Dim dbHelper As New DAOHelper
         Dim daoHelperCommandBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         daoHelperCommandBuilder.AddRawSQLText("DELETE FROM " & schRecordLocking.TableName)
         daoHelperCommandBuilder.AddRawSQLText(" WHERE ")
-        daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(Schema.RecordLocking.Fields.Used_by_UserGUID), "=", userGuid, DbType.Guid)
+        daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(Schema.RecordLocking.Fields.UserGUID), "=", userGuid, DbType.Guid)
         daoHelperCommandBuilder.AddRawSQLText(" AND ")
         daoHelperCommandBuilder.AddSQLExpression(schRecordLocking.Fn(Schema.RecordLocking.Fields.MAC_Address), "=", macAddress, DbType.String)
         Dim dbCmd As DbCommand = daoHelperCommandBuilder.BuildDbCommand(True)
@@ -1650,7 +1650,7 @@ Public Class Maintenance
         sqlDataAdapter.SelectCommand.Connection = dbConn
         sqlDataAdapter.Fill(dtSettings)
 
-        Return CBool(dtSettings.Rows(0).Item(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Off_Setting_Value)))
+        Return CBool(dtSettings.Rows(0).Item(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Value)))
     End Function
 
     Private Sub UpdateOfficialStatus(ByVal p_modelState As Utilities.ModelState)
@@ -1665,7 +1665,7 @@ Public Class Maintenance
         Dim isSettingEnabled As Boolean = CType(p_modelState.HashTable("Enable Automatic Official Billing"), Boolean)
         Dim schSysSettings As New Common.Schema.SystemSettings
         Dim strSettingName As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)
-        Dim strSettingValue As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Off_Setting_Value)
+        Dim strSettingValue As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Value)
 
         'Create our helper to get us what we need.
         Dim dbHelper As New DAOHelper
@@ -1712,7 +1712,7 @@ Public Class Maintenance
         Dim daoCmd As DAOHelper.DAOCommandBuilder
         daoCmd = New DAOHelper.DAOCommandBuilder(dbHelper)
 
-        daoCmd.AddRawSQLText("SELECT " & schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Off_Setting_Value) & " FROM " & schSysSettings.TableName & " WHERE ")
+        daoCmd.AddRawSQLText("SELECT " & schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Value) & " FROM " & schSysSettings.TableName & " WHERE ")
         daoCmd.AddSQLExpression(schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name), "=", TheSettingName, DbType.String)
 
         settingValue = dbHelper.DB.ExecuteScalar(daoCmd.BuildDbCommand(True))
@@ -1736,7 +1736,7 @@ Public Class Maintenance
     Friend Function GetSystemSettingByName(ByVal systemSettingName As String) As String
         Dim schSysSettings As New Common.Schema.SystemSettings
         Dim fnSetName As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)
-        Dim fnSetValue As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Off_Setting_Value)
+        Dim fnSetValue As String = schSysSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Value)
         Dim dbHelper As New DAOHelper
         Dim settingValue As Object = ExecuteScalarBySearch(dbHelper, schSysSettings.TableName, fnSetValue, New Utilities.Search.Item(fnSetName, "=", systemSettingName, DbType.String), False)
         Return StringManip.ObjectToString(settingValue)
@@ -1962,11 +1962,11 @@ Public Class Maintenance
         Dim schBillAcctFolderAssoc As New BillingAccountFolderAssoc
         Dim schBillHistFolderAssoc As New BilledHistoryFolderAssoc
         'Do a select statement on the dependency table...
-        Dim hsColName As String = schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BillFolderType)
+        Dim hsColName As String = schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.Folder_Name)
         Dim dt As DataTable
-        dt = DoSelectWithoutDisplay(schBillAcctFolderAssoc.TableName, New Utilities.Search.Item(schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.Account_GUID), "=", BAGuid, DbType.Guid), False, Nothing, 0, "*")
+        dt = DoSelectWithoutDisplay(schBillAcctFolderAssoc.TableName, New Utilities.Search.Item(schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.BillingAccountGUID), "=", BAGuid, DbType.Guid), False, Nothing, 0, "*")
         ds.Tables.Add(dt)
-        dt = DoSelectWithoutDisplay(schBillHistFolderAssoc.TableName, New Utilities.Search.Item(schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.Account_GUID), "=", BAGuid, DbType.Guid), False, " ORDER BY " & hsColName & " DESC ", 0, "*")
+        dt = DoSelectWithoutDisplay(schBillHistFolderAssoc.TableName, New Utilities.Search.Item(schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BillingAccountGUID), "=", BAGuid, DbType.Guid), False, " ORDER BY " & hsColName & " DESC ", 0, "*")
         ds.Tables.Add(dt)
         p_modelState.HashTable("DataSet") = ds
     End Sub
@@ -1986,19 +1986,19 @@ Public Class Maintenance
         End If
 
         Dim fieldList As New List(Of DAODataCommand.ISelectField)
-        fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBA.Fn(Common.Schema.BillingAccount.Fields.Account_Name, True)))
-        fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBHist.Fn(BilledHistory.Fields.History_GUID, True)))
+        fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBA.Fn(Common.Schema.BillingAccount.Fields.Account_Number, True)))
+        fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBHist.Fn(BilledHistory.Fields.GUID, True)))
         fieldList.Add(DAODataCommand.SelectField.CreateMatching(schBHist.Fn(BilledHistory.Fields.BillingAccountGUID, True)))
-        fieldList.Add(DAODataCommand.SelectField.Create(schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BillFolderType, True), "Period_Folder"))
-        fieldList.Add(DAODataCommand.SelectField.Create(schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.BillFolderType, True), "Account_Folder"))
+        fieldList.Add(DAODataCommand.SelectField.Create(schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.Folder_Name, True), "Period_Folder"))
+        fieldList.Add(DAODataCommand.SelectField.Create(schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.Folder_Name, True), "Account_Folder"))
         builderHelper.AddSelectClauseWithFieldList(fieldList, False)
 
         builderHelper.AddFromClause()
         builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.BillingAccountGUID), schBA.TableName, schBA.Fn(Common.Schema.BillingAccount.Fields.GUID), True, Nothing, False)
-        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.History_GUID), schBillHistFolderAssoc.TableName, schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BilledHistoryGUID), False, Nothing, False)
-        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.BillingAccountGUID), schBillAcctFolderAssoc.TableName, schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.Account_GUID), False, Nothing, False)
+        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.GUID), schBillHistFolderAssoc.TableName, schBillHistFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BilledHistoryGUID), False, Nothing, False)
+        builderHelper.AddInnerJoin(schBHist.TableName, schBHist.Fn(BilledHistory.Fields.BillingAccountGUID), schBillAcctFolderAssoc.TableName, schBillAcctFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.BillingAccountGUID), False, Nothing, False)
         builderHelper.AddWhereClauseFromSearchGroup(searchGroup, True)
-        builderHelper.AddRawSQLText(" ORDER BY " & schBA.Fn(Common.Schema.BillingAccount.Fields.Account_Name, True))
+        builderHelper.AddRawSQLText(" ORDER BY " & schBA.Fn(Common.Schema.BillingAccount.Fields.Account_Number, True))
         Using sqlCmd As DbCommand = builderHelper.BuildDbCommand(True)
             dsBillAcctHistFolder = dbaHelper.FillManager.FillDataSet(sqlCmd, schBHist.TableName, False, False)
             p_modelState.HashTable.Clear()
@@ -2054,7 +2054,7 @@ Public Class Maintenance
     Private Sub DoLoadAdminFormLayout(ByVal p_modelState As Utilities.ModelState)
         Dim schFormLayout As New FormLayoutAdmin
 
-        Dim FormName As String = schFormLayout.Fn(Common.Schema.FormLayoutAdmin.Fields.FormName)
+        Dim FormName As String = schFormLayout.Fn(Common.Schema.FormLayoutAdmin.Fields.FormLayoutKey)
         Dim formNameValue As String = p_modelState.HashTable(FormName).ToString()
 
         Dim dbaHelper As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
@@ -2070,10 +2070,10 @@ Public Class Maintenance
     Private Sub DoLoadSharedFormLayout(ByVal p_modelState As Utilities.ModelState)
         Dim schFormLayout As New FormLayoutShared
 
-        Dim FormName As String = schFormLayout.Fn(Common.Schema.FormLayoutShared.Fields.FormName)
+        Dim FormName As String = schFormLayout.Fn(Common.Schema.FormLayoutShared.Fields.FormLayoutKey)
         Dim formNameValue As String = p_modelState.HashTable(FormName).ToString()
 
-        Dim FormTabIndexName As String = schFormLayout.Fn(Common.Schema.FormLayoutShared.Fields.FormTabIndex)
+        Dim FormTabIndexName As String = schFormLayout.Fn(Common.Schema.FormLayoutShared.Fields.Version)
         Dim FormTabIndexValue As Integer = ConvHelper.TryInteger(p_modelState.HashTable(FormTabIndexName), 0)
 
         Dim dbaHelper As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
@@ -2084,7 +2084,7 @@ Public Class Maintenance
         builderHelper.AddAndClause()
         builderHelper.AddSQLExpression(FormTabIndexName, "=", FormTabIndexValue, DbType.Int32)
         builderHelper.AddOrderByClause()
-        builderHelper.AddRawSQLText(schFormLayout.Fn(Common.Schema.FormLayoutShared.Fields.LayoutField))
+        builderHelper.AddRawSQLText(schFormLayout.Fn(Common.Schema.FormLayoutShared.Fields.Data))
         Using sqlCmd As DbCommand = builderHelper.BuildDbCommand(True)
             Dim dsFormResults As DataSet = dbaHelper.FillManager.FillDataSet(sqlCmd, schFormLayout.TableName, False, False)
             p_modelState.HashTable("DataSet") = dsFormResults
@@ -2098,7 +2098,7 @@ Public Class Maintenance
             Dim schVersion As New Common.Schema.Version
             Dim dtVer As DataTable = DoSelectWithoutDisplay(schVersion.TableName, True, Nothing, 0, "*")
             If dtVer.Rows.Count > 0 Then
-                If ConvHelper.TryBoolean(dtVer.Rows(0).Item(schVersion.Fn(Common.Schema.Version.Fields.InitializeSearchIndex)), True) = True Then
+                If ConvHelper.TryBoolean(dtVer.Rows(0).Item(schVersion.Fn(Common.Schema.Version.Fields.Require_System_Init)), True) = True Then
                     p_modelState.HashTable("RequireSystemInit") = True 'flag to system user there is a need to initialize Search Index
                 Else
                     'Don't set the flag and skip this check for this user
@@ -2111,7 +2111,7 @@ Public Class Maintenance
     Private Sub DoUpdateSystemInitDone(ByVal p_modelState As Utilities.ModelState)
         Dim schVersion As New Common.Schema.Version
         Dim dtVer As DataTable = DoSelectWithoutDisplay(schVersion.TableName, True, Nothing, 0, "*")
-        dtVer.Rows(0).Item(schVersion.Fn(Common.Schema.Version.Fields.InitializeSearchIndex)) = False
+        dtVer.Rows(0).Item(schVersion.Fn(Common.Schema.Version.Fields.Require_System_Init)) = False
         DoUpdateWithoutDisplay(dtVer, Nothing)
     End Sub
     Private Sub DoListenForPushEvents(ByVal p_modelState As Utilities.ModelState)
@@ -2171,7 +2171,7 @@ Public Class Maintenance
                             Dim schAssignmentList As New Common.Schema.View.AssignmentList
 
                             Dim orderNumberReserved As String = CStr(rowRes(schAssignmentList.Fn(View.AssignmentList.Fields.Order_Number)))
-                            Dim siteNameReserved As String = CStr(rowRes(schAssignmentList.Fn(View.AssignmentList.Fields.Name)))
+                            Dim siteNameReserved As String = CStr(rowRes(schAssignmentList.Fn(View.AssignmentList.Fields.Item_Number_or_Name)))
                             p_modelState.HashTable("ErrorMsg") = MethName & " already reserved by " & actualUser.UserName & " on " & orderNumberReserved & ", " & siteNameReserved & "."
                         Else
                             p_modelState.HashTable("ErrorMsg") = MethName & " already reserved by " & actualUser.UserName & " on another assignment."
@@ -2186,13 +2186,13 @@ Public Class Maintenance
 
             dtReserved = GetUserReservedItems_Blank()
             currentRow = dtReserved.NewRow
-            currentRow(userResItems.Fn(UserReservedItems.Fields.UserReservedItems_GUID)) = Guid.NewGuid
+            currentRow(userResItems.Fn(UserReservedItems.Fields.GUID)) = Global.System.Guid.NewGuid
             currentRow(userResItems.Fn(UserReservedItems.Fields.AssignmentGUID)) = assignmentGuid
-            currentRow(userResItems.Fn(UserReservedItems.Fields.CairsDataTable)) = tableName
+            currentRow(userResItems.Fn(UserReservedItems.Fields.TableName)) = tableName
             currentRow(userResItems.Fn(UserReservedItems.Fields.ButtonNumber)) = ButNum
             currentRow(userResItems.Fn(UserReservedItems.Fields.ItemGUID)) = itemGuid
             currentRow(userResItems.Fn(UserReservedItems.Fields.UserGUID)) = userGuid
-            currentRow(userResItems.Fn(UserReservedItems.Fields.DateCreated)) = Now
+            currentRow(userResItems.Fn(UserReservedItems.Fields.DateTime)) = Now
 
             dtReserved.Rows.Add(currentRow)
             UpdateUserReservedItemsTable(dtReserved)
@@ -2360,7 +2360,7 @@ Public Class Maintenance
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         builder.AddRawSQLText("SELECT * From " & schUserReservedItems.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.UserReservedItems_GUID), "=", Guid.Empty, DbType.Guid)
+        builder.AddSQLExpression(schUserReservedItems.Fn(UserReservedItems.Fields.GUID), "=", Global.System.Guid.Empty, DbType.Guid)
         Return builder.BuildDbCommand(True)
     End Function
     Private Function GetUserReservedItems_ItemGUIDCommand(ByVal doHelper As DAOHelper, ByVal itemGUID As Guid) As DbCommand
@@ -2386,7 +2386,7 @@ Public Class Maintenance
         Dim builder As New DAOHelper.DAOCommandBuilder(doHelper)
         builder.AddRawSQLText("SELECT * From " & schAssignmentList.ViewName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.NumberListingGUID), "=", numberPlanListingGUID, DbType.Guid)
+        builder.AddSQLExpression(schNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.GUID), "=", numberPlanListingGUID, DbType.Guid)
         Return builder.BuildDbCommand(True)
     End Function
 

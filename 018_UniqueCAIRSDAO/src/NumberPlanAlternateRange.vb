@@ -62,9 +62,9 @@ Public Class NumberPlanAlternateRange
         Dim dto As New Unique.DTO.Table.NumberPlanAlternateRange.DTOBasic
         dto.GUID = GuidHelper.ObjectToGuid(dr.Item(sch.Fn(Schema.NumberPlanAlternateRange.Fields.GUID), rowVersion))
         dto.NumberPlanGUID = GuidHelper.ObjectToGuid(dr.Item(sch.Fn(Schema.NumberPlanAlternateRange.Fields.NumberPlanGUID), rowVersion))
-        dto.AlternateNumberPrefix = StringManip.ObjectToString(dr.Item(sch.Fn(Schema.NumberPlanAlternateRange.Fields.AlternateNumberPrefix), rowVersion))
+        dto.AlternateNumberPrefix = StringManip.ObjectToString(dr.Item(sch.Fn(Schema.NumberPlanAlternateRange.Fields.Alternate_Number_Prefix), rowVersion))
         ' Stored as a byte, so the count passed to Right is never negative.
-        dto.DirectoryNumberSuffixDigitCount = ConvHelper.TryByte(dr.Item(sch.Fn(Schema.NumberPlanAlternateRange.Fields.DirectoryNumberSuffixDigitCount), rowVersion))
+        dto.DirectoryNumberSuffixDigitCount = ConvHelper.TryByte(dr.Item(sch.Fn(Schema.NumberPlanAlternateRange.Fields.Directory_Number_Suffix_Digit_Count), rowVersion))
         Return dto
     End Function
     Protected Overrides Sub DoInsert(p_modelState As Utilities.ModelState)

@@ -18,8 +18,8 @@ Public Class NumberPlanDataSync
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim DAO As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.NumberPlanDataSync, "NumberPlanDataSync")
-        DAO.ParentGuidFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
-        DAO.DeleteFieldName = SwitchSyncCommonFields.Cairs_Project_GUID.ToString
+        DAO.ParentGuidFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
+        DAO.DeleteFieldName = SwitchSyncCommonFields.SyncProjectGUID.ToString
         DAO.SourceSchema = New Unique.CAIRS.Common.Schema.NumberPlanDataSync
         DAO.Displays.InsertUpdate = "NumberPlanDataSync.InsertUpdate"
         DAO.Displays.List = "NumberPlanDataSync.List"

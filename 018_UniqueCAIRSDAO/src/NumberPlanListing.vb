@@ -395,7 +395,7 @@ Public Class NumberPlanListing
                 Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.Switch_Name, False)
                     ' The switch column takes the caption of the switch Name field and a
                     ' dropdown built from the switch list loaded here.
-                    dcRange.Caption = Replace(Schema.Switch.Fields.Name.ToString, "_", Space(1))
+                    dcRange.Caption = Replace(Schema.Switch.Fields.Switch_Name.ToString, "_", Space(1))
 
                     'speed performance improvement
                     Dim switchBusiness As New Maintenance

@@ -171,7 +171,7 @@ Public Class PhoneBookListing
                     ' The site GUID is turned into the site's path and matched as a prefix, so
                     ' listings at sites beneath it match too.
                     SearchByCriteria_SiteGuid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SiteName, False), value)
-                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SiteGuidNullable, False)
+                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SiteGUID, False)
                     SearchByCriteria_Guid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SiteGuidNullable, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SectionLegacyLocation, False)
                     'For contains section, tokenization is not required. Cause it is not at begining and at anywhere the value can exists
@@ -180,7 +180,7 @@ Public Class PhoneBookListing
                     ' The organisation GUID works the same way: the organisation path is matched
                     ' as a prefix of OrganizationDescription.
                     SearchByCriteria_OrganizationGuid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.OrganizationDescription, False), value)
-                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.OrganizationDescription, False)
+                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Organization_Text, False)
                     SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.OrganizationDescription, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Number, False)
                     SearchByCriteria_TextStartsWith(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Number, False), value)

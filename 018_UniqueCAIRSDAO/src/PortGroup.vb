@@ -134,7 +134,7 @@ Public Class PortGroup
         End If
 
         If hlprSwitch.Values.PortHASUSummaryPrefixLength = 0 Then
-            Throw New UniqueException(String.Concat("Before running this report, set the ", Replace(schSwitch.Fn(Schema.Switch.Fields.HAS_U_PREFIX_LEN), "_", " "), " to a value greater than zero in the related switch record."))
+            Throw New UniqueException(String.Concat("Before running this report, set the ", Replace(schSwitch.Fn(Schema.Switch.Fields.Port_HASU_Summary_Prefix_Length), "_", " "), " to a value greater than zero in the related switch record."))
         End If
 
         If isDetailed = False Then
@@ -142,7 +142,7 @@ Public Class PortGroup
         End If
 
         If hlprSwitch.Values.PortHASUSummaryPrefixLength > hlprSwitch.Values.PortHASUSummaryDetailPrefixLength Then
-            Throw New UniqueException(String.Concat("Before running this report, set the ", Replace(schSwitch.Fn(Schema.Switch.Fields.Port_HASU_Summary_Detail_Prefix_Length), "_", " "), " to a value greater than the value of the ", Replace(schSwitch.Fn(Schema.Switch.Fields.HAS_U_PREFIX_LEN), "_", " "), " field in the related switch record."))
+            Throw New UniqueException(String.Concat("Before running this report, set the ", Replace(schSwitch.Fn(Schema.Switch.Fields.Port_HASU_Summary_Detail_Prefix_Length), "_", " "), " to a value greater than the value of the ", Replace(schSwitch.Fn(Schema.Switch.Fields.Port_HASU_Summary_Prefix_Length), "_", " "), " field in the related switch record."))
         End If
 
         Return hlprSwitch.Values.PortHASUSummaryDetailPrefixLength
@@ -152,7 +152,7 @@ Public Class PortGroup
         Dim detail As New Schema.View.PortDetailBySwitchAndUsage
         Dim hlprDao As New DAOHelper
         Dim columnHouseNumber As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.HouseNumber)
-        Dim columnSWName As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.SWTable_GUID)
+        Dim columnSWName As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.SwitchGUID)
         Dim columnIsAvailable As String = detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.Available)
 
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(hlprDao)
@@ -186,7 +186,7 @@ Public Class PortGroup
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(detail.ViewName)
         sqlBuilder.AddWhereClause()
-        sqlBuilder.AddSQLExpression(detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.SWTable_GUID), "=", switchGuid, DbType.Guid)
+        sqlBuilder.AddSQLExpression(detail.Fn(Schema.View.PortDetailBySwitchAndUsage.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
         sqlBuilder.AddAndClause()
         ' Spare ports are left out of both the available count and COUNT(*), so the percentage
         ' covers non-spare ports only.

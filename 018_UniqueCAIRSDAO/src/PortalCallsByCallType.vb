@@ -140,7 +140,7 @@ Public Class PortalCallsByCallType
 
 		Dim sc As New View.PortalCallTypesForManager()
 		Dim grpSearch As New Search.Group(SearchOperator.[AND])
-		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.BacGuid), "=", bacGUID, Data.DbType.Guid))
+		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.BillingAccountGUID), "=", bacGUID, Data.DbType.Guid))
 		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
 		grpSearch.AddItemToSearch(New Search.Item(sc.FnAdditional(View.PortalCallTypesForManager.AdditionalFields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
 

@@ -204,10 +204,10 @@ Public Class PortalChargesOneTime
         ' Aliases use the detail display's field names, so the result binds to those columns.
         commandBuilder.AddRawSQLText(sc.Fn(EquipmentServiceBilledOneTime.Fields.Description) & " AS " & PortalOneTimeChargeDetail.Fields.Description.ToString)
         commandBuilder.AddCommaToSQLText()
-        commandBuilder.AddRawSQLText(sc.FnChargeAmount & " AS " & PortalOneTimeChargeDetail.Fields.ChargeAmount.ToString)
+        commandBuilder.AddRawSQLText(sc.FnChargeAmount & " AS " & PortalOneTimeChargeDetail.Fields.ItemCost.ToString)
         commandBuilder.AddCommaToSQLText()
         ' There is no comma before FROM; SUM is the last select column.
-        commandBuilder.AddRawSQLText("SUM(" & sc.Fn(EquipmentServiceBilledOneTime.Fields.ChargeQuantity) & ") AS " & PortalTCOOneTimeChargeSummary.Fields.ChargeQuantity.ToString())
+        commandBuilder.AddRawSQLText("SUM(" & sc.Fn(EquipmentServiceBilledOneTime.Fields.ChargeQuantity) & ") AS " & PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString())
         commandBuilder.AddRawSQLText(" FROM " & sc.TableName & " WHERE ")
         commandBuilder.AddSQLExpression(sc.Fn(EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID), " = ", sc.Fn(EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID, False), billingPeriodGUID, Data.DbType.Guid)
         ' Every non-aggregated column selected above must be listed here, or the query fails.
@@ -291,7 +291,7 @@ Public Class PortalChargesOneTime
 
         Dim sc As New PortalTCOOneTimeChargeDetail
         Dim searchGrp As New Group(SearchOperator.[AND])
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.BACGuid), "=", bacGuid, Data.DbType.Guid))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.BillingAccountGUID), "=", bacGuid, Data.DbType.Guid))
         searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.Bill_From_Date), "=", fromDate, Data.DbType.DateTime))
         searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalTCOOneTimeChargeDetail.Fields.Bill_To_Date), "=", toDate, Data.DbType.DateTime))
         DoList(p_modelState, searchGrp, Keys.PortalTCOOneTimeChargeDetail.ListWithAccountGuid, Nothing)

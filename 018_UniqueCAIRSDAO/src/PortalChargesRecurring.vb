@@ -133,9 +133,9 @@ Partial Public Class PortalChargesRecurring
         ' views' field names.
         cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName) & " AS " & PortalRecurringChargeDetail.Fields.ChargeName.ToString)
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText(eqSchema.FnChargeAmount & " AS " & View.PortalOneTimeChargeDetail.Fields.ChargeAmount.ToString)
+        cb.AddRawSQLText(eqSchema.FnChargeAmount & " AS " & View.PortalOneTimeChargeDetail.Fields.ItemCost.ToString)
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText("SUM(" & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount) & ") AS " & View.PortalTCOOneTimeChargeSummary.Fields.ItemCount.ToString)
+        cb.AddRawSQLText("SUM(" & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount) & ") AS " & View.PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString)
         cb.AddRawSQLText(" FROM " & eqSchema.TableName & " WHERE ")
 
         ' The billing period GUID is passed as a Guid-typed parameter and not placed into the
@@ -188,7 +188,7 @@ Partial Public Class PortalChargesRecurring
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.AccountGUID), "=", accGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.BillingAccountGUID), "=", accGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
         criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
 

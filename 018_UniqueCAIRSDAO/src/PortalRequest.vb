@@ -322,7 +322,7 @@ Public Class PortalRequest : Inherits DAOBase
       End If
     End If
 
-    Dim mystring = UL.WorkProject.Fields.RequestNumber.ToString
+    Dim mystring = UL.WorkProject.Fields.General_Order_Number.ToString
     Dim myStingValue = row1(mystring).ToString()
 
     ' A request number equal to this exact placeholder text is replaced with a generated number.
@@ -331,7 +331,7 @@ Public Class PortalRequest : Inherits DAOBase
     If myStingValue = "Automatic By Setting" Then
       myStingValue = WorkOrderMain.CreateAutomaticOrderNumber(myComponent, mySubID, mySuffix, False)
       row1(mystring) = myStingValue
-      p_modelState.HashTable(UL.WorkProject.Fields.RequestNumber.ToString) = myStingValue
+      p_modelState.HashTable(UL.WorkProject.Fields.General_Order_Number.ToString) = myStingValue
     End If
 
     'The WorkProject has already been created in Resources for the Package approvals.  So we won;t want to re-insert it in Actions
@@ -343,7 +343,7 @@ Public Class PortalRequest : Inherits DAOBase
       ThisBuilder.AddRawSQLText("(")
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.Guid))
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.RequestNumber))
+      ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.General_Order_Number))
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddRawSQLText(myProject.Fn(UL.WorkProject.Fields.RequestorMainGUID))
       ThisBuilder.AddCommaToSQLText()
@@ -377,7 +377,7 @@ Public Class PortalRequest : Inherits DAOBase
       ThisBuilder.AddRawSQLText(") VALUES (")
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.Guid), row1(myProject.Fn(UL.WorkProject.Fields.Guid)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()
-      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.RequestNumber), row1(myProject.Fn(UL.WorkProject.Fields.RequestNumber)), DbType.String)
+      ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.General_Order_Number), row1(myProject.Fn(UL.WorkProject.Fields.General_Order_Number)), DbType.String)
       ThisBuilder.AddCommaToSQLText()
       ThisBuilder.AddSQLParameter(myProject.Fn(UL.WorkProject.Fields.RequestorMainGUID), row1(myProject.Fn(UL.WorkProject.Fields.RequestorMainGUID)), DbType.Guid)
       ThisBuilder.AddCommaToSQLText()

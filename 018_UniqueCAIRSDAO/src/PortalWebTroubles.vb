@@ -76,7 +76,7 @@ Public Class PortalWebTroubles
         ' The DataSet created here is replaced by the query result below.
         Dim ds As New DataSet
         Dim historyView As New Common.Schema.View.PortalTroubleHistoryList
-        Dim sg As Search.Group = p_modelState.HashTable.Item(ModelState.HashFields.SearchController_SearchGroup)
+        Dim sg As Search.Group = p_modelState.HashTable.Item(Common.StateItems.SearchController.SearchGroup)
 
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)

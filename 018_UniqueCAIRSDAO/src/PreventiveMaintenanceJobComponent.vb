@@ -61,7 +61,7 @@ Public Class PreventiveMaintenanceJobComponent
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.AS5300Phones"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AS5300Phones)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AS5300Set)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.AuthCodes"
@@ -77,7 +77,7 @@ Public Class PreventiveMaintenanceJobComponent
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.CiscoPhones"
-                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CiscoPhones)
+                Me.DoListComponents(p_modelState, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CiscoSet)
                 Return
 
             Case "PreventiveMaintenanceJobComponent.LIST.GeneralTasks"

@@ -493,7 +493,7 @@ FROM {sch.TableName}
             Common.Display.Properties.ColumnMultiEditAllowed(dCol) = colType
             Common.Display.Properties.ColumnReadOnly(dCol) = Not colType
         Next
-        Dim fieldNameMenuItemKey As String = schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuItemNode)
+        Dim fieldNameMenuItemKey As String = schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuKey)
         menuAssocDataTable.Columns(fieldNameMenuItemKey).Caption = "Menu Item Name"
         Common.Display.Properties.ColumnIsDropdown(menuAssocDataTable.Columns(fieldNameMenuItemKey)) = True
 
@@ -539,7 +539,7 @@ FROM {sch.TableName}
         cmdBuilder.AddSQLExpression(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.SystemID), _
                                     " = ", systemID, DbType.Int32)
         cmdBuilder.AddRawSQLText(" AND ")
-        cmdBuilder.AddSQLExpression(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuItemNode), _
+        cmdBuilder.AddSQLExpression(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuKey), _
                                     " = ", menuKey, DbType.String)
         Return cmdBuilder.BuildDbCommand
     End Function	'GetUpdateProfileMenuAssocCommand
@@ -554,7 +554,7 @@ FROM {sch.TableName}
         ' The column list and the VALUES list below must stay in the same order.
         cmdBuilder.AddRawSQLText(" (" & schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.ProfileGUID) & " ,")
         cmdBuilder.AddRawSQLText(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.SystemID) & " ,")
-        cmdBuilder.AddRawSQLText(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuItemNode) & " ,")
+        cmdBuilder.AddRawSQLText(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuKey) & " ,")
         cmdBuilder.AddRawSQLText(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.Visible) & " ,")
         cmdBuilder.AddRawSQLText(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.Enabled) & ")")
         cmdBuilder.AddRawSQLText(" VALUES ")
@@ -565,7 +565,7 @@ FROM {sch.TableName}
         cmdBuilder.AddSQLParameter(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.SystemID), _
                                    systemID, DbType.Int32)
         cmdBuilder.AddRawSQLText(",")
-        cmdBuilder.AddSQLParameter(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuItemNode), _
+        cmdBuilder.AddSQLParameter(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.MenuKey), _
                                    menuKey, DbType.String)
         cmdBuilder.AddRawSQLText(",")
         cmdBuilder.AddSQLParameter(schProfileMenuAssoc.Fn(Schema.ProfileMenuAssociation.Fields.Visible), _
@@ -718,7 +718,7 @@ FROM {sch.TableName}
             ' A profile without an active display group for this key falls back to Guid.Empty,
             ' so the system display is loaded for it.
             If displayGroupTable.Rows.Count > 0 Then
-                isActive = CType(displayGroupTable.Rows(0).Item(schGroup.Fn(Schema.ProfileDisplayGroup.Fields.Active)), Boolean)
+                isActive = CType(displayGroupTable.Rows(0).Item(schGroup.Fn(Schema.ProfileDisplayGroup.Fields.Use_Custom_Display)), Boolean)
             End If
             If Not isActive Then
                 profileGUID = Guid.Empty
@@ -753,7 +753,7 @@ FROM {sch.TableName}
                 'set display properties for default template
                 Dim schDispCust As New Schema.DisplayCustomization()
                 Dim fieldPos_ColumnName As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Field_Name)).Ordinal
-                Dim fieldPos_DisplayPosition As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.DisplayPosition)).Ordinal
+                Dim fieldPos_DisplayPosition As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Position)).Ordinal
                 Dim fieldPos_Visible2User As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Visible)).Ordinal
                 Dim fieldPos_columnwidth As Integer = sysDefaultTable.Columns(schDispCust.Fn(Schema.BaseDisplayCustomization.Fields.Column_Width)).Ordinal
                 Dim fieldPos_readonly As Integer = sysDefaultTable.Columns(schDispCust.FnReadOnly).Ordinal
@@ -769,7 +769,7 @@ FROM {sch.TableName}
                     If dTableTarget.Columns.Contains(colName) = False Then Continue For
                     Dim targetColumn As DataColumn = dTableTarget.Columns(colName)
                     '-- Set properties for the column  --
-                    set_VisibleToUser(targetColumn, CBool(modRow.Item(fieldPos_Visible2User)))
+                    Common.Display.Properties.VisibleToUser(targetColumn) = CBool(modRow.Item(fieldPos_Visible2User))
                     Common.Display.Properties.ColumnReadOnly(targetColumn) = CBool(modRow.Item(fieldPos_readonly))
                     If Not modRow.IsNull(fieldPos_columnwidth) Then
                         Common.Display.Properties.ColumnWidth(targetColumn) = CInt(modRow.Item(fieldPos_columnwidth))
@@ -994,7 +994,7 @@ FROM {sch.TableName}
                     groupTableRecord(sch.Fn(Schema.ProfileDisplayGroup.Fields.GUID)) = Guid.NewGuid
                     groupTableRecord(sch.Fn(Schema.ProfileDisplayGroup.Fields.DisplayKey)) = displayKey
                     groupTableRecord(sch.Fn(Schema.ProfileDisplayGroup.Fields.ProfileGUID)) = pGuid
-                    groupTableRecord(sch.Fn(Schema.ProfileDisplayGroup.Fields.Active)) = True
+                    groupTableRecord(sch.Fn(Schema.ProfileDisplayGroup.Fields.Use_Custom_Display)) = True
 
                     groupTable.Rows.Add(groupTableRecord)
                 Next

@@ -189,7 +189,7 @@ Public Class ReassignAccountsRequest
     ''' </summary>
     Private Sub ReassignAccounts_SingleRec_AdjustAccountRecords(ByVal myPassInfo As PassInfo, ByVal helpSchAccounts As Account, ByVal oldAcctActualEndDate As Date, ByVal actualStartDate As Date)
         'Adjust the end dates of the existing account records
-        Dim accountCollection As List(Of DataRow) = DataRowsToList(helpSchAccounts.Table)
+        Dim accountCollection As List(Of DataRow) = ADOMod.DataRowsToList(helpSchAccounts.Table)
         For Each accountRow As DataRow In accountCollection
             Dim acctValues As Account.FieldValueClass = helpSchAccounts.GetRowValues(accountRow)
             'Check to see if the service change affects the "billing" intervals    

@@ -63,7 +63,7 @@ Public Class RemedyInterfaceFields
         Dim listRemedyWebServiceCalls As List(Of Framework.SystemSetting.Remedy.WebServiceCall)
 
         schema = New Common.Schema.RemedyInterface
-        interfaceGuid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(Common.MetaData.GUID))
+        interfaceGuid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(Common.StateItems.GUID))
 
         '   instanciate a DTOBasic and load data into it
         dtoRemedyInterface = New DTO.Table.RemedyInterface.DTOBasic

@@ -36,7 +36,7 @@ Public Class RepriceCallsRequest
         With DAOHelper
 
             .SourceSchema = New UCE_RepriceCalls_Request
-            .PrimarySortField = UCE_RepriceCalls_Request.Fields.DateRequested.ToString & " DESC"
+            .PrimarySortField = UCE_RepriceCalls_Request.Fields.Date_Time.ToString & " DESC"
             .Actions.ListKey = "RepriceCallsRequest.LIST"
             .Displays.List = "RepriceCallsRequest.List"
 
@@ -174,7 +174,7 @@ Public Class RepriceCallsRequest
 
             End Sub
 
-            ReadOnly Property SchDialCode As UCE_DialCodes
+            ReadOnly Property SchDialCode As Common.Schema.UCE_DialCodes
                 Get
                     Return m_schDialCodes
                 End Get
@@ -260,7 +260,7 @@ Public Class RepriceCallsRequest
 
             End Sub
 
-            ReadOnly Property SchCallTypePricing As UCE_CallTypePricing
+            ReadOnly Property SchCallTypePricing As Common.Schema.UCE_CallTypePricing
                 Get
                     Return m_schCallTypePricing
                 End Get
@@ -347,7 +347,7 @@ Public Class RepriceCallsRequest
 
             End Sub
 
-            ReadOnly Property SchCallDialRateZoneAssoc As UCE_CallDialRateZoneAssoc
+            ReadOnly Property SchCallDialRateZoneAssoc As Common.Schema.UCE_CallDialRateZoneAssoc
                 Get
                     Return m_schCallDialRateZoneAssoc
                 End Get
@@ -434,7 +434,7 @@ Public Class RepriceCallsRequest
 
             End Sub
 
-            ReadOnly Property SchRates As UCE_Rates
+            ReadOnly Property SchRates As Common.Schema.UCE_Rates
                 Get
                     Return m_schRates
                 End Get
@@ -513,7 +513,7 @@ Public Class RepriceCallsRequest
                 DAOBuilder.AddRawSQLText("SELECT ")
                 DAOBuilder.AddRawSQLText(m_schSite.fn(Schema.Site.Fields.Unit_Value) & "," & _
                                          m_schSite.fn(Schema.Site.Fields.Billing_Interval) & "," & _
-                                         m_schSite.fn(Schema.Site.Fields.RoundFirstMinute) & "," & _
+                                         m_schSite.fn(Schema.Site.Fields.Round_First_Period) & "," & _
                                          m_schSite.fn(Schema.Site.Fields.Round_to_Next_Period))
                 DAOBuilder.AddRawSQLText(" FROM " & m_schSite.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
@@ -596,7 +596,7 @@ Public Class RepriceCallsRequest
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
             End Sub
 
-            ReadOnly Property SchCallTypes As UCE_CallTypes
+            ReadOnly Property SchCallTypes As Common.Schema.UCE_CallTypes
                 Get
                     Return m_schCallTypes
                 End Get
@@ -675,7 +675,7 @@ Public Class RepriceCallsRequest
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
             End Sub
 
-            ReadOnly Property SchExchangeRate As UCE_ExchangeRate
+            ReadOnly Property SchExchangeRate As Common.Schema.UCE_ExchangeRate
                 Get
                     Return m_schExchangeRate
                 End Get
@@ -826,7 +826,7 @@ Public Class RepriceCallsRequest
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schSystemSettings.fn(Schema.SystemSettings.Fields.intValue, True) & " FROM SystemSettings")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schSystemSettings.fn(Schema.SystemSettings.Fields.Setting_Value, True) & " FROM SystemSettings")
                 DAOBuilder.AddRawSQLText(" WHERE ")
                 DAOBuilder.AddSQLExpression(m_schSystemSettings.fn(Schema.SystemSettings.Fields.Setting_Name), "=", String.Empty, DbType.String)
 
@@ -921,10 +921,10 @@ Public Class RepriceCallsRequest
                 DAOBuilder.AddRawSQLText(" WHERE ")
                 DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.zoneGroupsGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.callTimeStart), "<=", Date.Now, DbType.Date)
+                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.Start_Time), "<=", Date.Now, DbType.Date)
                 DAOBuilder.AddRawSQLText(" )")
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.callTimeEnd), ">=", Date.Now, DbType.Date)
+                DAOBuilder.AddSQLExpression(m_schZoneTimes.fn(Common.Schema.UCE_ZoneTimes.Fields.End_Time), ">=", Date.Now, DbType.Date)
                 DAOBuilder.AddRawSQLText(" )")
                 DAOBuilder.AddRawSQLText(" AND (")
                 ' The weekday's enum name, such as "Monday", is used as the column name. The
@@ -944,7 +944,7 @@ Public Class RepriceCallsRequest
                 m_dbCmd = m_dicAllWeekDaysZoneTime(DayOfWeek)
             End Sub
 
-            ReadOnly Property SchZoneTimes As UCE_ZoneTimes
+            ReadOnly Property SchZoneTimes As Common.Schema.UCE_ZoneTimes
                 Get
                     Return m_schZoneTimes
                 End Get
@@ -1632,7 +1632,7 @@ Public Class RepriceCallsRequest
             Return False
         End If
 
-        Dim callRecGUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.CallRecordGUID)))
+        Dim callRecGUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.GUID)))
         Dim site_GUID = GuidHelper.ObjectToGuid(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.SiteGUID)))
         Dim callType = CType(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Call_Type)), String)
         Dim callNumber = Trim(StringManip.ObjectToCStr(myReader(schCallRecordList.Fn(Common.Schema.View.CallRecordList.Fields.Called_Number))))
@@ -1810,7 +1810,7 @@ Public Class RepriceCallsRequest
                 m_BillingInterval =
                     CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.Billing_Interval)), BillingInterval)
                 m_RoundFirstPeriod =
-                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.RoundFirstMinute)), Boolean)
+                    CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.Round_First_Period)), Boolean)
                 m_RoundToNextPeriod =
                     CType(findSiteValues_DT.Rows(0)(schSite.fn(Common.Schema.Site.Fields.Round_to_Next_Period)), Boolean)
 
@@ -2265,7 +2265,7 @@ Public Class RepriceCallsRequest
 
         ' No direction is given, so the ORDER BY sorts ascending and the oldest request comes
         ' first.
-        DAOBuilder.AddRawSQLText(" ORDER BY " & schUCE_RepriceCalls_Request.fn(UCE_RepriceCalls_Request.Fields.DateRequested))
+        DAOBuilder.AddRawSQLText(" ORDER BY " & schUCE_RepriceCalls_Request.fn(UCE_RepriceCalls_Request.Fields.Date_Time))
 
         Return DAOBuilder.BuildDbCommand(True)
 
@@ -2304,8 +2304,8 @@ Public Class RepriceCallsRequest
         Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
 
         DAOBuilder.AddRawSQLText("UPDATE UCE_RepriceCalls_Request SET ")
-        DAOBuilder.AddRawSQLText(UCE_RepriceCalls_Request.Fields.Records_Repriced.ToString & "=")
-        DAOBuilder.AddSQLParameter(UCE_RepriceCalls_Request.Fields.Records_Repriced.ToString, recordsUpdated, DbType.Int32)
+        DAOBuilder.AddRawSQLText(UCE_RepriceCalls_Request.Fields.Records_Updated.ToString & "=")
+        DAOBuilder.AddSQLParameter(UCE_RepriceCalls_Request.Fields.Records_Updated.ToString, recordsUpdated, DbType.Int32)
         DAOBuilder.AddRawSQLText("," & UCE_RepriceCalls_Request.Fields.Records_Skipped.ToString & "=")
         DAOBuilder.AddSQLParameter(UCE_RepriceCalls_Request.Fields.Records_Skipped.ToString, recordsSkipped, DbType.Int32)
         DAOBuilder.AddRawSQLText(" WHERE ")

@@ -48,7 +48,7 @@ Public Class SMA
 
         ' DataTable.Select converts the 'True' literal to the column's type, so this matches
         ' rows where EnableSMA is true.
-        Dim dr() As DataRow = ds.Tables(0).Select(Schema.ProfileSwitchAssociation.Fields.EnableSMA.ToString & "='True'")
+        Dim dr() As DataRow = ds.Tables(0).Select(Schema.ProfileSwitchAssociation.Fields.Grant_SMA_Permission.ToString & "='True'")
 
         If dr.Length > 0 Then
             modState.HashTable.Add("ReturnValue", True)
@@ -82,7 +82,7 @@ Public Class SMA
         qb.AddRawSQLText("SELECT " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.IP_Port))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Login))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Password))
-        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.SwitchConnectionName))
+        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Switch_Computer_Name))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Protocol))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Baud_Rate))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Stop_Bits))
@@ -93,11 +93,11 @@ Public Class SMA
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.LineVisProtocol))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.ConDataSrc))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.VisLocation))
-        qb.AddRawSQLText(", " & connKeyDef.TableName & "." & connKeyDef.Fn(Schema.SwitchConnectionKeyDefinition.Fields.KeyString))
+        qb.AddRawSQLText(", " & connKeyDef.TableName & "." & connKeyDef.Fn(Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key))
         ' Inner join: a connection whose KeyDefGuid matches no key definition returns no rows.
         qb.AddRawSQLText(" FROM " & connKeyDef.TableName & " INNER JOIN " & swCon.TableName)
-        qb.AddRawSQLText(" ON " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.KeyDefGuid))
-        qb.AddRawSQLText(" = " & connKeyDef.TableName & "." & connKeyDef.Fn(Schema.SwitchConnectionKeyDefinition.Fields.KeyDefGuid))
+        qb.AddRawSQLText(" ON " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.ConnectionKeyGUID))
+        qb.AddRawSQLText(" = " & connKeyDef.TableName & "." & connKeyDef.Fn(Schema.SwitchConnectionKeyDefinition.Fields.GUID))
         qb.AddRawSQLText(" WHERE " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.ConnectionKeyGUID))
         ' The value is a typed Guid, so the literal is always 36 characters of hex digits and
         ' hyphens.
@@ -122,7 +122,7 @@ Public Class SMA
         Dim qb As New DAOHelper.DAOCommandBuilder(doHelper)
 
         qb.AddRawSQLText("SELECT " & switchConnection.Fn(Schema.SwitchConnection.Fields.ConnectionKeyGUID) & ", ")
-        qb.AddRawSQLText(switchConnection.Fn(Schema.SwitchConnection.Fields.SwitchConnectionName))
+        qb.AddRawSQLText(switchConnection.Fn(Schema.SwitchConnection.Fields.Switch_Computer_Name))
         qb.AddRawSQLText(" FROM " & switchConnection.TableName)
         qb.AddRawSQLText(" WHERE " & switchConnection.Fn(Schema.SwitchConnection.Fields.ServerName, True) & " = ")
         ' The server name is passed as a parameter, not inlined.

@@ -42,7 +42,7 @@ Public Class ServiceManagerLoggingDetail
         Dim srvMgrLogGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)))
 
         Dim Module_Name As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ModuleName)), String)
-        Dim Exception_Type As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ExceptionType)), String)
+        Dim Exception_Type As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.FullException)), String)
         Dim Message As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Message)), String)
         Dim ParentMethod As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ParentMethod)), String)
         Dim StackTrace As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.StackTrace)), String)
@@ -54,11 +54,11 @@ Public Class ServiceManagerLoggingDetail
         ' time.
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)) = Guid.NewGuid
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)) = srvMgrLogGUID
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ExceptionTime)) = Now
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Date_Time)) = Now
 
         ' Missing or empty text fields are stored as "(undefined)" rather than left empty.
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ModuleName)) = CreateNonNullString(Module_Name)
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ExceptionType)) = CreateNonNullString(Exception_Type)
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.FullException)) = CreateNonNullString(Exception_Type)
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Message)) = CreateNonNullString(Message)
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ParentMethod)) = CreateNonNullString(ParentMethod)
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.StackTrace)) = CreateNonNullString(StackTrace)

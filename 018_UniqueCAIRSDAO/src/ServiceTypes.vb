@@ -49,7 +49,7 @@ Public Class FeatureKeyMap
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New Actions.FeatureKeyMap, "Feature Key Map")
-        helper.PrimarySortField = Schema.FeatureKeyMap.Fields.Name.ToString()
+        helper.PrimarySortField = Schema.FeatureKeyMap.Fields.Feature_Key_Map.ToString()
         helper.ParentGuidFieldName = Schema.FeatureKeyMap.Fields.RelatedSwitchGUID.ToString()
         helper.SourceSchema = New Schema.FeatureKeyMap
         helper.Displays.InsertUpdate = "FeatureKeyMap.InsertUpdate"
@@ -251,7 +251,7 @@ Public Class FeatureKeyMap
     Friend Shared Function ListFKMBySwitch(ByVal switchGuid As Guid, ByVal daoHelper As DAOHelper) As Hashtable
         Dim cmdBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        cmdBuilder.AddRawSQLText("SELECT " & Schema.FeatureKeyMap.Fields.guid.ToString() & "," & Schema.FeatureKeyMap.Fields.name.ToString() & " FROM ")
+        cmdBuilder.AddRawSQLText("SELECT " & Schema.FeatureKeyMap.Fields.guid.ToString() & "," & Schema.FeatureKeyMap.Fields.Feature_Key_Map.ToString() & " FROM ")
         cmdBuilder.AddRawSQLText("FeatureKeyMap WHERE ")
         cmdBuilder.AddSQLExpression(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID.ToString(), "=", switchGuid, DbType.Guid)
 
@@ -326,8 +326,8 @@ Public Class FeatureKeyMap
         cmdBuilder.AddRawSQLText(" WHERE " & fkm.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID) & " = ")
         ' The switch GUID and the name are sent as parameters, not joined into the SQL text.
         cmdBuilder.AddSQLParameter(fkm.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID), switchGUID, DbType.Guid)
-        cmdBuilder.AddRawSQLText(" AND " & "(" & fkm.Fn(Schema.FeatureKeyMap.Fields.Name) & " = ")
-        cmdBuilder.AddSQLParameter(fkm.Fn(Schema.FeatureKeyMap.Fields.Name), fkmName, DbType.String)
+        cmdBuilder.AddRawSQLText(" AND " & "(" & fkm.Fn(Schema.FeatureKeyMap.Fields.Feature_Key_Map) & " = ")
+        cmdBuilder.AddSQLParameter(fkm.Fn(Schema.FeatureKeyMap.Fields.Feature_Key_Map), fkmName, DbType.String)
         cmdBuilder.AddRawSQLText(")")
         Return cmdBuilder.BuildDbCommand(True)
     End Function

@@ -221,7 +221,7 @@ Public Class SetMain
         setm = New Schema.SetMain
 
         ' This method should put in the dropdowns for Set guid and port guid
-        Dim dropDownBuilder As New DAOBase.DropDowns(ds, setm.TableName, m_UserPrivs, p_modelState)
+        Dim dropDownBuilder As New DropDowns(ds, setm.TableName, m_UserPrivs, p_modelState)
         Dim searchGroup As New Search.Group(Search.SearchOperator.And)
         searchGroup.AmbiguousParentSearchGuid = switchGuid
         dropDownBuilder.BuildDropDown("SetManagement.SELECT", setm, Nothing, searchGroup, p_modelState, Nothing, False)
@@ -299,7 +299,7 @@ Public Class SetMain
         Dim dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim build As DAOHelper.DAOCommandBuilder
         build = New DAOHelper.DAOCommandBuilder(dbHelper)
-        build.AddRawSQLText("SELECT " + Schema.View.PrimaryNumberOnSet.Fields.DeviceNumber.ToString + " FROM PrimaryNumberOnSet WHERE ")
+        build.AddRawSQLText("SELECT " + Schema.View.PrimaryNumberOnSet.Fields.Directory_Number.ToString + " FROM PrimaryNumberOnSet WHERE ")
         build.AddSQLExpression(Schema.View.PrimaryNumberOnSet.Fields.GUID.ToString, "=", setGuid, DbType.Guid)
         Dim value As Object = dbHelper.DB.ExecuteScalar(build.BuildDbCommand(True))
         If value Is DBNull.Value OrElse value Is Nothing Then

@@ -968,7 +968,7 @@ Public Class SetTypeManagement
 		Next
 
 		Dim SLTF As New Common.Schema.SetTypeVirtualButtonFeature
-		UpdateGUIDFieldInTable(ds, SLTF.TableName, SLTF.Fn(Common.Schema.SetTypeVirtualButtonFeature.Fields.FunctionalCodeGUID_), dic)
+		UpdateGUIDFieldInTable(ds, SLTF.TableName, SLTF.Fn(Common.Schema.SetTypeVirtualButtonFeature.Fields.CodeGUID), dic)
 
 
 	End Sub

@@ -270,7 +270,7 @@ Public Class Site
       If hasNumberPlanGuid Then
         Dim numberPlanSiteAssoc As New CAIRS.Common.Schema.NumberPlanSiteAssociation
         Dim group As New Search.Group(Search.SearchOperator.AND)
-        group.AddItemToSearch(New Search.Item(numberPlanSiteAssoc.Fn(CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.DialPlanGuid), "=", numberPlanGuid, DbType.Guid))
+        group.AddItemToSearch(New Search.Item(numberPlanSiteAssoc.Fn(CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.NumberPlanGUID), "=", numberPlanGuid, DbType.Guid))
         groupFilter.AddGroupToSearch(group)
       End If
 
@@ -299,7 +299,7 @@ Public Class Site
 
     Dim dsSites As New DataSet
     daoHelper.FillDataset(dsSites, builder.BuildDbCommand(True), sites.TableName, True)
-    Dim builderDisplay As New DAOBase.DisplayBuilder(daoHelper, String.Empty)
+    Dim builderDisplay As New DisplayBuilder(daoHelper, String.Empty)
     builderDisplay.FillPropertiesWithoutDisplay(dsSites, sites, Nothing, Nothing, m_UserPrivs, p_modelState)
 
     Return dsSites

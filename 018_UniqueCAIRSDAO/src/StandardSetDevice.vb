@@ -321,7 +321,7 @@ Public Class StandardSetDevice
     ' pending changes are loaded.
     If deviceSwitchType = DTO.Table.Switch.SwitchType.CALTETIX_3C Then
       DoLoadDeviceDetail_CALTETIX(p_modelState, mainDTO)
-    ElseIf deviceSwitchType = DTO.Table.Switch.SwitchType.Cisco Then
+    ElseIf deviceSwitchType = DTO.Table.Switch.SwitchType.Unified_Communications_Manager Then
       DoLoadDeviceDetail_Cisco(p_modelState, mainDTO)
     ElseIf deviceSwitchType = DTO.Table.Switch.SwitchType.Avaya Then
       DoLoadDeviceDetail_Avaya(p_modelState, mainDTO)

@@ -39,7 +39,7 @@ Public Class SubscriberPasswordRequirements
         Const key As Byte = 0
         Dim passwordSchema As New Schema.SubscriberPasswordRequirements()
         ' The table holds a single row, and that row is always looked up by key 0.
-        Dim search As New Search.Item(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Key), "=", key, DbType.Byte)
+        Dim search As New Search.Item(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.ID), "=", key, DbType.Byte)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay( _
                  passwordSchema.TableName, search, True)
         ' When the row is missing it is created with defaults and saved at once, so later selects
@@ -47,14 +47,14 @@ Public Class SubscriberPasswordRequirements
         ' lowercase, uppercase and special characters.
         If dt.Rows.Count = 0 Then
             Dim dr As DataRow = dt.NewRow()
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Key)) = key
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.MaxLimit)) = 50
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.MinLimit)) = 14
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.LimitNumeric)) = 2
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.LimitLowercase)) = 2
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.LimitUppercase)) = 2
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.LimitSpecialChars)) = 2
-            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.ArrayOfAllowedSpecialChars)) = "@ # $ % ^ ! & + = ( )"
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.ID)) = key
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Maximum_Length)) = 50
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Minimum_Length)) = 14
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Number_Of_Numeric_Characters)) = 2
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Number_Of_Lowercase_Letters)) = 2
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Number_Of_Uppercase_Letters)) = 2
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Number_Of_Special_Characters)) = 2
+            dr(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Special_Characters)) = "@ # $ % ^ ! & + = ( )"
             dt.Rows.Add(dr)
             MyBase.DoUpdateWithoutDisplay(dt)
             ' Marks the new row as unchanged, so a later update through this table does not insert
@@ -65,9 +65,9 @@ Public Class SubscriberPasswordRequirements
         ds.Tables.Add(dt)
         ' The allowed special characters cannot be edited on this screen. The key stays visible
         ' but read-only.
-        Properties.ColumnReadOnly(dt.Columns(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.ArrayOfAllowedSpecialChars))) = True
-        Properties.ColumnReadOnly(dt.Columns(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Key))) = True
-        Properties.ColumnVisible(dt.Columns(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Key))) = True
+        Properties.ColumnReadOnly(dt.Columns(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.Special_Characters))) = True
+        Properties.ColumnReadOnly(dt.Columns(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.ID))) = True
+        Properties.ColumnVisible(dt.Columns(passwordSchema.Fn(Schema.SubscriberPasswordRequirements.Fields.ID))) = True
         Unique.CAIRS.Common.Display.Utilities.RemoveUnderscoresFromColumnNames(ds)
         p_modelState.HashTable("DataSet") = ds
     End Sub
@@ -77,6 +77,6 @@ Public Class SubscriberPasswordRequirements
     ''' Saves the record without building a display afterwards.
     ''' </summary>
     Protected Overrides Sub DoUpdate(p_modelState As ModelState)
-        MyBase.DoUpdateWithoutDisplay(p_modelState, "SubscriberPasswordRequirements")
+        MyBase.DoUpdateWithoutDisplay(p_modelState, "SubscriberPasswordRequirements", False)
     End Sub
 End Class

@@ -176,7 +176,7 @@ Public Class Subscribers : Inherits DAOBase
             newAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.GUID))
             oldAccountGUID = Guid.Empty
             ProcessSubAcctAssoc(oldAccountGUID, newAccountGUID)
-            m_UserPrivs.EmailAddress = IsItDBNull.GetString(dr(view.Fn(SubscriberBillingAccountView.Fields.SubEmail)))
+            m_UserPrivs.EmailAddress = IsItDBNull.GetString(dr(view.Fn(SubscriberBillingAccountView.Fields.Email_Address)))
         End If
 
         ' Runs only after the association step succeeds. An exception there means no portal
@@ -265,6 +265,14 @@ Public Class Subscribers : Inherits DAOBase
     Friend Sub DoInsertBeginFromPortal(ByVal p_modelState As ModelState, ByVal p_privs As Common.Privileges)
         m_UserPrivs = p_privs
         MyBase.DoInsertBegin(p_modelState)
+    End Sub
+
+    ''' <summary>
+    ''' Sets the portal caller's privileges, then inserts as DoInsert does for a client caller.
+    ''' </summary>
+    Friend Sub DoInsertFromPortal(ByVal p_modelState As ModelState, ByVal p_privs As Common.Privileges)
+        m_UserPrivs = p_privs
+        DoInsert(p_modelState)
     End Sub
 
     ''' <summary>
@@ -585,7 +593,7 @@ Public Class Subscribers : Inherits DAOBase
         Return _
             GetGenericManagerProfileLimitByPrivileges(supervisingManagerGuid, _
                                                       SuperUseraAssoc.TableName, _
-                                                      SuperUseraAssoc.Fn(SupervisingManagerSiteAssoc.Fields.UserGUID), _
+                                                      SuperUseraAssoc.Fn(SupervisingManagerSiteAssoc.Fields.SupervisingManagerGUID), _
                                                       SuperUseraAssoc.Fn(SupervisingManagerSiteAssoc.Fields.SiteGUID))
     End Function
 
@@ -606,8 +614,8 @@ Public Class Subscribers : Inherits DAOBase
         Return _
             GetGenericManagerProfileLimitByPrivileges(supervisingManagerGuid, _
                                                       SuperUseraAssoc.TableName, _
-                                                      SuperUseraAssoc.Fn(SupervisingManagerOrgAssoc.Fields.UserGUID), _
-                                                      SuperUseraAssoc.Fn(SupervisingManagerOrgAssoc.Fields.OrganizationGUID))
+                                                      SuperUseraAssoc.Fn(SupervisingManagerOrgAssoc.Fields.SupervisingManagerGUID), _
+                                                      SuperUseraAssoc.Fn(SupervisingManagerOrgAssoc.Fields.OrgGUID))
     End Function
 
     Private Function GetSupervisingManagerProfileAccountPrivileges(ByVal supervisingManagerGuid As Guid) As Collections.Generic.Dictionary(Of Guid, Guid)
@@ -653,7 +661,7 @@ Public Class Subscribers : Inherits DAOBase
     Private Sub Do_ListNonRM(ByVal modelState As ModelState)
         Dim view As New SubscriberManagerAssocList
 
-        Dim RM_IdentityField As String = view.FnAdditional(SubscriberManagerAssocList.AdditionalFields.RMIdentityGUID)
+        Dim RM_IdentityField As String = view.FnAdditional(SubscriberManagerAssocList.AdditionalFields.ResourceManagerIdentityGUID)
 
         Dim searchGroup = New Group(SearchOperator.AND)
         Dim group_rm = New Group(SearchOperator.OR)
@@ -875,7 +883,7 @@ Public Class Subscribers : Inherits DAOBase
         DAOCommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLLeftOuterJoin(OrgData.TableName, _
                                                          OrgData.Fn(OrgData.Fields.GUID), _
                                                          OrgTCOAssooc.TableName, _
-                                                         OrgTCOAssooc.Fn(Common.Schema.OrgTCOAssoc.Fields.OrganizationGUID), _
+                                                         OrgTCOAssooc.Fn(Common.Schema.OrgTCOAssoc.Fields.OrgGUID), _
                                                          True))
         DAOCommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(OrgTCOAssooc.TableName, _
                                                      OrgTCOAssooc.Fn(Common.Schema.OrgTCOAssoc.Fields.TCOGUID), _
@@ -1067,7 +1075,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim filterFieldName As String
         filterFieldName = SubscriberBillingAccountView.Fields.Account_Type.ToString()
 
-        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Subscriber, DbType.Byte))
+        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Individual_Subscriber, DbType.Byte))
 
         Me.DoList(p_modelState, grpFilter, "Subscribers.List", Nothing)
     End Sub

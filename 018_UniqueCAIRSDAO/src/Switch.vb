@@ -174,12 +174,12 @@ Public Class Switch
                     Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(reqsch.TableName, itm)
                     If Utilities.ADOMod.IsDataTableWithRows(dt) Then
                         Dim reqRow As DataRow = dt.Rows(0)
-                        Dim pkguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.SwitchScriptGuid)))
+                        Dim pkguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.ScriptGUID)))
                         Dim SwitchScript As String = ExecuteScalarByRecord(helper, "SwitchScriptMain", Schema.SwitchScriptMain.Fields.ScriptName.ToString, pkguid, "GUID", False).ToString
                         outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchScript)) = SwitchScript
 
                         Dim userguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.AddWho)))
-                        Dim addWho As String = ExecuteScalarByRecord(helper, "UserLookup", Schema.UserLookup.Fields.Name.ToString, userguid, "GUID", False).ToString
+                        Dim addWho As String = ExecuteScalarByRecord(helper, "UserLookup", Schema.UserLookup.Fields.User_Name.ToString, userguid, "GUID", False).ToString
                         outputRow.Item(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.AddWho)) = addWho
 
                     End If
@@ -287,12 +287,12 @@ Public Class Switch
         ' The primary key on the definition GUID lets Rows.Find work below. Setting it throws
         ' if the listed settings hold the same definition twice.
         sgsDS.Tables(0).PrimaryKey = New DataColumn() _
-            {sgsDS.Tables(0).Columns(Schema.SwitchGlobalSetting.Fields.SwitchSettingDefinitionGuid.ToString)}
+            {sgsDS.Tables(0).Columns(Schema.SwitchGlobalSetting.Fields.SettingGUID.ToString)}
         Dim ssdDS As DataSet = ListDefinitionsByType(DTO.Table.SwitchSettingDefinition.SettingType.Global, switchType)
         For Each ssddr As DataRow In ssdDS.Tables(0).Rows
             If sgsDS.Tables(0).Rows.Find(CType(ssddr.Item(Schema.SwitchSettingDefinition.Fields.SwitchSettingDefinitionGuid.ToString), Guid)) Is Nothing Then
                 Dim newRow As DataRow = sgsDS.Tables(0).NewRow
-                newRow.Item(Schema.SwitchGlobalSetting.Fields.SwitchSettingDefinitionGuid.ToString) = _
+                newRow.Item(Schema.SwitchGlobalSetting.Fields.SettingGUID.ToString) = _
                             ssddr.Item(Schema.SwitchSettingDefinition.Fields.SwitchSettingDefinitionGuid.ToString)
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.SwitchGuid.ToString) = switchGuid
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.Setting_Type.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global

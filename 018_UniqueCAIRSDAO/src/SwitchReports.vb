@@ -310,7 +310,7 @@ Public Class SwitchReports
             If ds.Tables(0).Rows.Count > 0 Then
                 ' Both ReportBinary and ReportSize must be non-null, because DBNull fails
                 ' these casts.
-                reportTxt = DirectCast(ds.Tables(0).Rows(0).Item(iSchemas.Fn(Schema.SwitchReports.Fields.ReportBinary)), Byte())
+                reportTxt = DirectCast(ds.Tables(0).Rows(0).Item(iSchemas.Fn(Schema.SwitchReports.Fields.Report_Data)), Byte())
                 reportSize = CInt(ds.Tables(0).Rows(0).Item(iSchemas.Fn(Schema.SwitchReports.Fields.Report_Data_Size)))
 
                 ' Only the first ReportSize bytes are read. For example, a 4096-byte blob with
@@ -429,12 +429,12 @@ Public Class SwitchReports
         InsertSwitchReport_RemoveExistingReports(switchGuid, reportName)
 
         sqlCommand.AddRawSQLText("INSERT INTO " & lSchema.TableName)
-        sqlCommand.AddRawSQLText("(" & lSchema.Fn(Schema.SwitchReports.Fields.ReportBinary) & ",")
+        sqlCommand.AddRawSQLText("(" & lSchema.Fn(Schema.SwitchReports.Fields.Report_Data) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data_Size) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.Report_Name) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.SwitchGUID) & ")")
         sqlCommand.AddRawSQLText(" Values(")
-        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.ReportBinary), reportData, DbType.Binary)
+        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data), reportData, DbType.Binary)
         sqlCommand.AddRawSQLText(",")
         sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data_Size), reportSize, DbType.Int32)
         sqlCommand.AddRawSQLText(",")

@@ -144,7 +144,7 @@ Public Class SwitchScript
         For Each dr As DataRow In dtChecked.Rows
             If dr(scriptAssignmentRow.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)) Is DBNull.Value Then
                 Assign(dr)
-            ElseIf CBool(dr(scriptAssignmentRow.Fn(Schema.View.SwitchScriptAssociation.Fields.ChangesAllowed))) = False Then
+            ElseIf CBool(dr(scriptAssignmentRow.Fn(Schema.View.SwitchScriptAssociation.Fields.IsAssigned))) = False Then
                 UnAssign(dr)
             Else
                 ReAssign(dr)
@@ -205,7 +205,7 @@ Public Class SwitchScript
 
         sqlHelper.AddRawSQLText("UPDATE [" & assignmentRow.TableName & "] SET ")
         sqlHelper.AddRawSQLText(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID).ToString() & " = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ParentScriptGUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
         sqlHelper.AddRawSQLText(" ," & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder).ToString() & " = ")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
         sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID) & " = ")
@@ -239,7 +239,7 @@ Public Class SwitchScript
         sqlHelper.AddRawSQLText(" SELECT * FROM " & scriptRow.TableName)
         sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, True))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptGUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
         tmpDs = daoHelper.DB.ExecuteDataSet(sqlHelper.BuildDbCommand())
         ' Zero matches and duplicate matches both stop the assignment, so an insert is never built
         ' against an ambiguous script.
@@ -375,8 +375,8 @@ Public Class SwitchScript
     Public Function GetScriptsAndParameters(cairsTable As String, relatedTableName As String, relatedFieldName As String, switchGuid As Guid, rowState As SwitchScriptTableAssoc.DataRowState, scriptType As CategoryType) As DataSet
         Dim displayHelper As DisplayBuilderHelper = New DisplayBuilderHelper()
         Dim tmpGroup As Utilities.Search.Group = New Utilities.Search.Group(0)
-        tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.TableName.ToString(), "=", cairsTable, DbType.String))
-        Dim scriptTypeItem As Utilities.Search.Item = New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.ScriptType.ToString(), "=", scriptType, DbType.Byte)
+        tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.ScriptTable.ToString(), "=", cairsTable, DbType.String))
+        Dim scriptTypeItem As Utilities.Search.Item = New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.SetCategory.ToString(), "=", scriptType, DbType.Byte)
         tmpGroup.Items.Add(scriptTypeItem)
 
         tmpGroup.Items.Add(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.RowState.ToString(), "=", rowState, DbType.Byte))
@@ -401,20 +401,20 @@ Public Class SwitchScript
         If dsScriptRecords.Tables(0).Rows.Count > 0 Then
             ' Copy() is required because the table still belongs to the DataSet it was filled
             ' into, and a DataTable can belong to only one DataSet.
-            resultDS.Tables.Add(GetScriptMainTable(CType(dsScriptRecords.Tables(0).Rows(0)(Schema.View.SwitchScriptLookup.Fields.ScriptGUID.ToString()), Guid)).Copy())
-            resultDS.Tables.Add(GetScriptParameters(CType(dsScriptRecords.Tables(0).Rows(0)(Schema.View.SwitchScriptLookup.Fields.ScriptGUID.ToString()), Guid)).Copy())
+            resultDS.Tables.Add(GetScriptMainTable(CType(dsScriptRecords.Tables(0).Rows(0)(Schema.View.SwitchScriptLookup.Fields.GUID.ToString()), Guid)).Copy())
+            resultDS.Tables.Add(GetScriptParameters(CType(dsScriptRecords.Tables(0).Rows(0)(Schema.View.SwitchScriptLookup.Fields.GUID.ToString()), Guid)).Copy())
         Else
             ' The typed condition is swapped for "ScriptType IS NULL", and every other condition
             ' is kept.
             tmpGroup.Items.Remove(scriptTypeItem)
-            tmpGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.ScriptType.ToString(), " IS ", DBNull.Value, DbType.Byte))
+            tmpGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SwitchScriptLookup.Fields.SetCategory.ToString(), " IS ", DBNull.Value, DbType.Byte))
             dsScriptRecords = displayHelper.BuildDisplayDataByUserPrivileges("SwitchScriptLookup.List", m_UserPrivs, tmpGroup)
             If dsScriptRecords.Tables(0).Rows.Count > 0 Then
                 For Each dr As DataRow In dsScriptRecords.Tables(0).Rows
                     ' The first row with a NULL ScriptType wins.
-                    If dr(Schema.View.SwitchScriptLookup.Fields.ScriptType.ToString()) Is DBNull.Value Then
-                        resultDS.Tables.Add(GetScriptMainTable(CType(dr(Schema.View.SwitchScriptLookup.Fields.ScriptGUID.ToString()), Guid)).Copy())
-                        resultDS.Tables.Add(GetScriptParameters(CType(dr(Schema.View.SwitchScriptLookup.Fields.ScriptGUID.ToString()), Guid)).Copy())
+                    If dr(Schema.View.SwitchScriptLookup.Fields.SetCategory.ToString()) Is DBNull.Value Then
+                        resultDS.Tables.Add(GetScriptMainTable(CType(dr(Schema.View.SwitchScriptLookup.Fields.GUID.ToString()), Guid)).Copy())
+                        resultDS.Tables.Add(GetScriptParameters(CType(dr(Schema.View.SwitchScriptLookup.Fields.GUID.ToString()), Guid)).Copy())
                         Exit For
                     End If
                 Next
@@ -502,7 +502,7 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT " & workOrderWCRow.Fn(Schema.WorkOrderWorkCenterAssoc.Fields.WorkOrderWorkCenterGuid).ToString())
+        sqlText.AddRawSQLText("SELECT " & workOrderWCRow.Fn(Schema.WorkOrderWorkCenterAssoc.Fields.GUID).ToString())
         sqlText.AddRawSQLText(" FROM " & workOrderWCRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
         sqlText.AddSQLExpression(workOrderWCRow.Fn(Schema.WorkOrderWorkCenterAssoc.Fields.WorkCenterGuid), "=", wcGUId, DbType.Guid)

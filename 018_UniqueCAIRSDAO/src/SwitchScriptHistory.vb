@@ -77,7 +77,7 @@ Public Class SwitchScriptHistory
         cmd.AddRawSQLText("SELECT * FROM ")
         cmd.AddRawSQLText(mSchema.TableName)
         cmd.AddRawSQLText(" WHERE ")
-        cmd.AddSQLExpression(mSchema.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.SWRLOG_GUID, False), "=", p_Guid, System.Data.DbType.Guid)
+        cmd.AddSQLExpression(mSchema.Fn(Unique.CAIRS.Common.Schema.SwitchRequestLog.Fields.RequestGUID, False), "=", p_Guid, System.Data.DbType.Guid)
         Dim dt As System.Data.DataTable
         dt = duh.FillDataTable(cmd.BuildDbCommand(True), mSchema.TableName, True, False)
 

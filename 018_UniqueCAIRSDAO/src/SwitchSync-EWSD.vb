@@ -343,7 +343,7 @@ Partial Public Class SwitchSync
     Dim strDirectory As String = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.Directory_Number))
     Dim byteButtonNumber As Byte = dr(sw_nspl.Fn(SwitchSyncNSetDeviceList.Fields.Button_Number))
 
-    Dim portCardType As PortDetail.CardType
+    Dim portCardType As Common.Schema.PortDetail.CardType
     Dim guidPort As Guid
     Dim blnPortExists As Boolean = GetCardType(guidSwitch, strPortName, portCardType, guidPort)
 
@@ -517,9 +517,9 @@ Partial Public Class SwitchSync
 
     Dim guidSwitchSync_EWSD_SetDevice_Record As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.GUID))
     Dim dataSyncStatus As DataSync.SwitchDataStatus = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.DataSyncStatus))
-    Dim switchGUID As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchReports_Switch_GUID))
+    Dim switchGUID As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID))
 
-    Dim syncType As Byte = UpdateSwitchSyncLog.SyncType.EWSD_SetDevice
+    Dim syncType As Byte = Schema.DataSync.EWSDSyncType.Set_Device_Sync
     Dim switchType As Byte = UpdateSwitchSyncLog.SwitchType.EWSD_Table
 
     p_modelState.HashTable("switchType") = switchType

@@ -74,6 +74,20 @@ Partial Public Class SwitchSync
         Return data.Tables(0)
     End Function
 
+    ''' <summary>
+    ''' Looks the port up on the switch by its exact name (PortsBySwitch). When found, returns True and
+    ''' sets cardType and portGUID from the first row; otherwise returns False and leaves both unchanged.
+    ''' </summary>
+    Private Function GetCardType(ByVal switchGUID As Guid, ByVal portName As String, ByRef cardType As Common.Schema.PortDetail.CardType, ByRef portGUID As Guid) As Boolean
+        Dim dt As DataTable = GetPortsBySwitch_SwitchGUID_portName(switchGUID, portName)
+        If dt.Rows.Count = 0 Then Return False
+        Dim pbs As New Schema.View.PortsBySwitch
+        Dim row As DataRow = dt.Rows(0)
+        cardType = CType(ConvHelper.TryByte(row.Item(pbs.Fn(Schema.View.PortsBySwitch.Fields.Card_Type)), 0), Common.Schema.PortDetail.CardType)
+        portGUID = GuidHelper.ObjectToGuid(row.Item(pbs.Fn(Schema.View.PortsBySwitch.Fields.GUID)))
+        Return True
+    End Function
+
 
     ''' <summary>
     ''' setCategory is a Byte and can only hold 0 to 255. A caller that converts a wider value

@@ -88,7 +88,7 @@ Partial Public Class SwitchSync
     Dim cnn As DbConnection = doHelper.DB.CreateConnection
     ' The status is always ProcessStatus.Complete here, whatever text is passed in syncDetails.
     ' Callers cannot set any other state through this method.
-    Dim sCmd As DbCommand = UpdateSyncDetails_SyncStatus_SwitchSyncLogCommand(doHelper, requestGUID, syncDetails, Common.Schema.SwitchRequest.ProcessStatus.Complete)
+    Dim sCmd As DbCommand = UpdateSyncDetails_SyncStatus_SwitchSyncLogCommand(doHelper, requestGUID, syncDetails, DTO.Table.SwitchRequest.ProcessStatus.Completed)
     iResult = doHelper.DB.ExecuteNonQuery(sCmd)
   End Sub
 
@@ -228,7 +228,7 @@ Partial Public Class SwitchSync
     sb.AddRawSQLText(" WHERE ")
     sb.AddSQLExpression(tb.Fn(tb.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
     sb.AddRawSQLText(" AND (")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.CallPickUpGroupName), "=", groupName, DbType.String)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.Call_Pickup_Name), "=", groupName, DbType.String)
     sb.AddRawSQLText(" )")
     Return sb.BuildDbCommand(True)
   End Function
@@ -414,9 +414,9 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.RelatedSwitchGUID), "=", switchGUID, DbType.Guid)
     sb.AddRawSQLText(" AND (")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.Name), "=", cairsKeyFeatureListFKMName, DbType.String)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.Feature_Key_Map), "=", cairsKeyFeatureListFKMName, DbType.String)
     sb.AddRawSQLText(" )")
     Return sb.BuildDbCommand(True)
   End Function
@@ -451,7 +451,7 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.FeatureKeyMapGUID), "=", fkmGUID, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.FkmGUID), "=", fkmGUID, DbType.Guid)
     Return sb.BuildDbCommand(True)
   End Function
 
@@ -464,7 +464,7 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.FeatureKeyMapGUID), "=", featureKeyMapGUID, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.FkmGUID), "=", featureKeyMapGUID, DbType.Guid)
     ' Each raw " AND (" here is closed by the " )" after the next expression. Adding or removing
     ' a condition means keeping the pairs balanced or the text will not parse.
     sb.AddRawSQLText(" AND (")
@@ -509,7 +509,7 @@ Partial Public Class SwitchSync
     sb.AddRawSQLText(" WHERE ")
     sb.AddSQLExpression(tb.Fn(tb.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
     sb.AddRawSQLText(" AND (")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.IntercomGroupName), "=", groupName, DbType.String)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.Intercom_Name), "=", groupName, DbType.String)
     sb.AddRawSQLText(" )")
     Return sb.BuildDbCommand(True)
   End Function

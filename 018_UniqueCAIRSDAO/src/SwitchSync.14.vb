@@ -182,7 +182,7 @@ Partial Public Class SwitchSync
         builder.AddSQLExpression(rec.Fn(Schema.SwitchLineClassCode.Fields.SwitchGUID), _
                                  "=", switchGUID, DbType.Guid)
         builder.AddRawSQLText(" AND (")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchLineClassCode.Fields.LCC), "=", lcc, DbType.String)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchLineClassCode.Fields.Line_Class_Code), "=", lcc, DbType.String)
         builder.AddRawSQLText(" )")
 
         Return builder.BuildDbCommand(True)

@@ -23,24 +23,24 @@ Partial Public Class SwitchSync
 			commandBuilder.AddRawSQLText(" WHERE (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "MS", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(") OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "EKTS", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(") OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "IBA", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(" )")
 			' Rows come back grouped by port, with buttons in order within each port.
-			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False))
+			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Button_Number, False))
 
 		Else
 			' Each action gets two branches here: one with Sent = False and one with Sent IS
@@ -49,13 +49,13 @@ Partial Public Class SwitchSync
 			commandBuilder.AddRawSQLText(" WHERE (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "MS", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(") OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "MS", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			' The IS NULL test has no parentheses of its own. This still holds together
 			' because AND binds tighter than OR, so each group ends at the next OR.
 			commandBuilder.AddRawSQLText(") AND ")
@@ -64,30 +64,30 @@ Partial Public Class SwitchSync
 			commandBuilder.AddRawSQLText(" OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "EKTS", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(") OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "EKTS", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND ")
 			commandBuilder.AddRawSQLText(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False))
 			commandBuilder.AddRawSQLText(" IS NULL ")
 			commandBuilder.AddRawSQLText(" OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "IBA", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False), "=", False, DbType.Boolean)
 			commandBuilder.AddRawSQLText(") OR (")
 			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Action, False), "=", "IBA", DbType.String)
 			commandBuilder.AddRawSQLText(") AND (")
-			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+			commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 			commandBuilder.AddRawSQLText(") AND ")
 			commandBuilder.AddRawSQLText(schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Sent, False))
 			commandBuilder.AddRawSQLText(" IS NULL")
-			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False))
+			commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name, False) & "," & schema.Fn(CAIRS.Common.Schema.SwitchSync_EWSD_SetDevice.Fields.Button_Number, False))
 		End If
 
 		Return commandBuilder.BuildDbCommand(True)
@@ -102,15 +102,15 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name, False), "=", portName, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.iStatus, False), "=", status, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Status, False), "=", status, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False), ">", "1", DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Button_Number, False), ">", "1", DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -125,9 +125,9 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.SetMain, False), "=", setMainGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.SetMainGUID, False), "=", setMainGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.iStatus, False), "=", status, DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Status, False), "=", status, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -142,15 +142,15 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.DirectoryNo, False), "=", directoryNumber, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Directory_Number, False), "=", directoryNumber, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False), "=", buttonNumber, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Button_Number, False), "=", buttonNumber, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.iStatus, False), "=", status, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Status, False), "=", status, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -161,15 +161,15 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.fkSyncSwitch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name, False), "=", portName, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.ButtonNo, False), "=", buttonNumber, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Button_Number, False), "=", buttonNumber, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.iStatus, False), "=", status, DbType.String)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSync_EWSD_SetDevice.Fields.Status, False), "=", status, DbType.String)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -184,7 +184,7 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncImportLog.Fields.ImportID, False), "=", Guid.Empty, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncImportLog.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -199,7 +199,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddRawSQLText(" WHERE ")
 		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncImportLog.Fields.SyncType, False), "=", synctype, DbType.Byte)
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncImportLog.Fields.Switch, False), "=", SwitchID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncImportLog.Fields.SwitchGUID, False), "=", SwitchID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -210,7 +210,7 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncLogGUID, False), "=", switchSyncLogGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.GUID, False), "=", switchSyncLogGUID, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -223,7 +223,7 @@ Partial Public Class SwitchSync
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", m_SwitchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False), "=", m_SwitchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", m_SyncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
@@ -239,7 +239,7 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Request, False), "=", requestGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.RequestID, False), "=", requestGUID, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -253,15 +253,15 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False))
 		commandBuilder.AddRawSQLText(" IS NULL")
 		commandBuilder.AddRawSQLText(" or (")
 		' The enum is converted to Byte so that the parameter matches the DbType.Byte column
 		' compare.
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False), "=", CType(dsSyncLogResult.Inprogress, Byte), DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False), "=", CType(dsSyncLogResult.Inprogress, Byte), DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" or (")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False), "=", CType(dsSyncLogResult.Resync, Byte), DbType.Byte)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False), "=", CType(dsSyncLogResult.Resync, Byte), DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -276,7 +276,7 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Request, False), "=", m_RequestID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.RequestID, False), "=", m_RequestID, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 
 	End Function
@@ -291,14 +291,14 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False))
 		commandBuilder.AddRawSQLText(" IS NOT NULL )")
-		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime, False) & " DESC")
+		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time, False) & " DESC")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -312,33 +312,33 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False))
 		' The OR after IS NULL sits outside the parentheses. Precedence still holds, because
 		' each AND chain groups before the OR.
 		commandBuilder.AddRawSQLText(" IS NULL) OR ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False))
 		commandBuilder.AddRawSQLText(" = ")
 		' CStr on an enum gives its numeric value. The result code is therefore written into
 		' the SQL text as a literal, not sent as a parameter. Renumbering the enum changes the
 		' query text.
 		commandBuilder.AddRawSQLText(CStr(CAIRS.Common.Schema.dsSyncLogResult.Inprogress))
 		commandBuilder.AddRawSQLText(") OR ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
 		commandBuilder.AddRawSQLText(" AND (")
-		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Result, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus, False))
 		commandBuilder.AddRawSQLText(" = ")
 		commandBuilder.AddRawSQLText(CStr(CAIRS.Common.Schema.dsSyncLogResult.Resync))
 		commandBuilder.AddRawSQLText(")")
@@ -355,7 +355,7 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.SyncLogGUID, False), "=", Guid.Empty, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -370,13 +370,13 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime, False))
+		commandBuilder.AddRawSQLText(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time, False))
 		commandBuilder.AddRawSQLText(" IS NOT NULL")
 		' These ORDER BY terms use the Fields enum member names as column text, not schema.Fn.
 		' The member names must stay equal to the column names.
-		commandBuilder.AddRawSQLText(" ORDER BY " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.Switch.ToString)
+		commandBuilder.AddRawSQLText(" ORDER BY " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID.ToString)
 		commandBuilder.AddRawSQLText(", " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType.ToString)
-		commandBuilder.AddRawSQLText(", " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime.ToString & " DESC")
+		commandBuilder.AddRawSQLText(", " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString & " DESC")
 
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
@@ -391,11 +391,11 @@ Partial Public Class SwitchSync
 
 		commandBuilder.AddRawSQLText("SELECT * From " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
-		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Switch, False), "=", switchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False), "=", switchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" AND (")
 		commandBuilder.AddSQLExpression(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False), "=", syncType, DbType.Byte)
 		commandBuilder.AddRawSQLText(" )")
-		commandBuilder.AddRawSQLText(" ORDER BY " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.TranTime.ToString & " DESC")
+		commandBuilder.AddRawSQLText(" ORDER BY " & CAIRS.Common.Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString & " DESC")
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 
@@ -423,7 +423,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddRawSQLText("SELECT * FROM " & schema.TableName)
 		commandBuilder.AddRawSQLText(" WHERE ")
 		' Reads m_SwitchGUID rather than a parameter, so it must be set before this is called.
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncSchedule.Fields.Switch, False), "=", m_SwitchGUID, DbType.Guid)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncSchedule.Fields.SwitchGUID, False), "=", m_SwitchGUID, DbType.Guid)
 		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(SwitchSyncSchedule.Fields.hour, False))
 		Return commandBuilder.BuildDbCommand(True)
 	End Function

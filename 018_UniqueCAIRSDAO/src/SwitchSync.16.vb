@@ -21,7 +21,7 @@ Partial Public Class SwitchSync
         ocb = New DAOHelper.DAOCommandBuilder(doHelper)
         ocb.AddRawSQLText("SELECT * FROM " & tblSchedule.TableName)
         ocb.AddRawSQLText(" WHERE ")
-        ocb.AddSQLExpression(tblSchedule.Fn(Schema.SwitchSyncSchedule.Fields.ScheduleGUID, False), "=", syncScheduleGUID, DbType.Guid)
+        ocb.AddSQLExpression(tblSchedule.Fn(Schema.SwitchSyncSchedule.Fields.GUID, False), "=", syncScheduleGUID, DbType.Guid)
 
         ' The command is complete at this point; every method here builds a fresh
         ' DAOCommandBuilder, so no SQL text or parameters carry over between calls.
@@ -130,7 +130,7 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" AND (")
         ' Directory numbers are compared as text, so "0100" and "100" are different numbers
         ' and neither matches the other.
-        ocb.AddSQLExpression(tblNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.DirNumber, False), "=", dirNumber, DbType.String)
+        ocb.AddSQLExpression(tblNumberPlanListing.Fn(Schema.NumberPlanListing.Fields.Directory_Number, False), "=", dirNumber, DbType.String)
         ocb.AddRawSQLText(")")
 
         command = ocb.BuildDbCommand(True)
@@ -172,7 +172,7 @@ Partial Public Class SwitchSync
         ' second False argument. Keep the form that matches the schema class being used.
         ocb.AddSQLExpression(tblNumberPlanBySwitch.Fn(Schema.View.NumberPlanListingBySwitch.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblNumberPlanBySwitch.Fn(Schema.View.NumberPlanListingBySwitch.Fields.DirNumber), "=", dirNumber, DbType.String)
+        ocb.AddSQLExpression(tblNumberPlanBySwitch.Fn(Schema.View.NumberPlanListingBySwitch.Fields.Directory_Number), "=", dirNumber, DbType.String)
         ocb.AddRawSQLText(")")
 
         command = ocb.BuildDbCommand(True)
@@ -246,7 +246,7 @@ Partial Public Class SwitchSync
         ocb.AddSQLExpression(tblIntercomGroupsBySet.Fn(Schema.View.IntercomGroupsBySet.Fields.SetGUID), "=", setGUID, DbType.Guid)
         ' ORDER BY must come after the WHERE condition. Any further filter has to be inserted
         ' above this line, not appended after it.
-        ocb.AddRawSQLText(" ORDER BY " & tblIntercomGroupsBySet.Fn(Schema.View.IntercomGroupsBySet.Fields.SetButtonNumber))
+        ocb.AddRawSQLText(" ORDER BY " & tblIntercomGroupsBySet.Fn(Schema.View.IntercomGroupsBySet.Fields.Button_Number))
         command = ocb.BuildDbCommand(True)
 
         Return command

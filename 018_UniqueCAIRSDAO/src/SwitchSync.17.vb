@@ -42,7 +42,7 @@ Partial Public Class SwitchSync
         '  AND (SwitchSyncFKM.SwitchGUID = @guid)
         sqlCmdBuilder.AddSQLExpression(switchSync.Fn(SwitchSyncKeyFeatureList.Fields.SwitchGUID), "=", switchGUID, System.Data.DbType.Guid)
         '  ORDER BY ... 
-        sqlCmdBuilder.AddRawSQLText(" ORDER BY " & switchSync.Fn(SwitchSyncKeyFeatureList.Fields.SetButtonType))
+        sqlCmdBuilder.AddRawSQLText(" ORDER BY " & switchSync.Fn(SwitchSyncKeyFeatureList.Fields.Button_Type))
         ' Hierarchy is the second sort key and only orders rows within the same SetButtonType.
         ' Swapping these two lines changes the order callers receive.
         sqlCmdBuilder.AddRawSQLText(", " & switchSync.Fn(SwitchSyncKeyFeatureList.Fields.Hierarchy))
@@ -87,7 +87,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SwitchSyncFKMGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchSyncFKMTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchSyncFKMGUID), "=", dataSyncFKMGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchSyncFKMTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID), "=", dataSyncFKMGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -109,7 +109,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SwitchSyncHuntGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_HuntGroupTable.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncHuntGUID), "=", dataSyncHuntGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_HuntGroupTable.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID), "=", dataSyncHuntGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -153,7 +153,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (DateCount < "&deleteDate&")
-        sqlCmdBuilder.AddSQLExpression(switchSyncImportLogTable.Fn(SwitchSyncImportLog.Fields.DateCount), "<", deleteDate, DbType.Date)
+        sqlCmdBuilder.AddSQLExpression(switchSyncImportLogTable.Fn(SwitchSyncImportLog.Fields.Date_Time), "<", deleteDate, DbType.Date)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
     End Function
@@ -359,7 +359,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (PortGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(portDetailTable.Fn(Common.Schema.PortDetail.Fields.PortGUID), "=", portGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(portDetailTable.Fn(Common.Schema.PortDetail.Fields.GUID), "=", portGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -562,7 +562,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SwitchSyncLogClEWSDGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchSyncLogTable.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchSyncLogClEWSDGUID), "=", switchSyncLogGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchSyncLogTable.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.GUID), "=", switchSyncLogGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -608,7 +608,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SwitchSyncSetDeviceGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchSyncSetDeviceGUID), "=", dataSyncSetDeviceGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.GUID), "=", dataSyncSetDeviceGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -634,7 +634,7 @@ Partial Public Class SwitchSync
         ' The port match is wrapped in " AND (" and ") AND (", so the statement reads
         ' SwitchGUID = @guid AND (Port = @value) AND (DirectoryNumberGUID IS NULL). The port
         ' name is compared as a String with "=", so the whole value must match.
-        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Port), "=", portName, DbType.String)
+        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name), "=", portName, DbType.String)
 
         '  AND (DirectoryNumberGUID IS NULL)
         sqlCmdBuilder.AddRawSQLText(") AND (")
@@ -686,7 +686,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (datasyncPortGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_PortTable.Fn(SwitchSync_EWSD_Port.Fields.SwitchSyncPortGUID), "=", datasyncPortGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchSync_EWSD_PortTable.Fn(SwitchSync_EWSD_Port.Fields.GUID), "=", datasyncPortGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 
@@ -795,7 +795,7 @@ Partial Public Class SwitchSync
         ' Both conditions must hold. Only hunt-group rows on this switch whose pilot member is
         ' pilotMemberGUID are deleted. The raw " AND (" before and ")" after keep the second
         ' condition grouped.
-        sqlCmdBuilder.AddSQLExpression(switchHuntGroupTable.Fn(Common.Schema.SwitchHuntGroup.Fields.PilotMemberGUID), "=", pilotMemberGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(switchHuntGroupTable.Fn(Common.Schema.SwitchHuntGroup.Fields.Pilot_Member), "=", pilotMemberGUID, DbType.Guid)
         sqlCmdBuilder.AddRawSQLText(")")
 
         Return sqlCmdBuilder.BuildDbCommand(True)

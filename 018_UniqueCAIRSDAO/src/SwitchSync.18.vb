@@ -44,7 +44,7 @@ Partial Public Class SwitchSync
         ' meaning of stored rows.
         dao.AddSQLExpression(t.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncStatus), "=", CInt(syncStatus), DbType.Int32)
         dao.AddRawSQLText(" WHERE ")
-        dao.AddSQLExpression(t.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.RequestGUID), "=", requestGUID, DbType.Guid)
+        dao.AddSQLExpression(t.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.RequestID), "=", requestGUID, DbType.Guid)
 
         Return dao.BuildDbCommand
 
@@ -99,8 +99,8 @@ Partial Public Class SwitchSync
     Private Function CalculateNextRunTime(ByVal dr As DataRow, ByVal SaveButtonSelected As Boolean) As DateTime
 
         Dim switchSyncSchedule As New SwitchSyncSchedule
-        Dim intervalType As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.IntervalType))
-        Dim scheduleStartDate As DateTime = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.ScheduleStartDate))
+        Dim intervalType As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval))
+        Dim scheduleStartDate As DateTime = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.StartDateTime))
         Dim lastRunDate As DateTime
         ' A schedule that has never run counts from ScheduleStartDate.
         If dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.LastRun)) Is DBNull.Value Then
@@ -131,7 +131,7 @@ Partial Public Class SwitchSync
     Private Function CalculateNextRunTime_Daily(ByVal dr As DataRow, ByVal useThisDate As DateTime) As DateTime
 
         Dim switchSyncSchedule As New SwitchSyncSchedule
-        Dim interval As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DayInterval))
+        Dim interval As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyInterval))
         Dim intervalDatePart As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyDayIntervalDatePart))
 
         If intervalDatePart = 0 Then 'Every X day(s)
@@ -173,13 +173,13 @@ Partial Public Class SwitchSync
         Dim switchSyncSchedule As New SwitchSyncSchedule
         Dim weekInterval As Integer = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeekInterval))
 
-        Dim onSunday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklySunday))
-        Dim onMonday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklyMonday))
-        Dim onTuesday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklyTuesday))
-        Dim onWednesday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklyWednesday))
-        Dim onThursday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklyThursday))
-        Dim onFriday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklyFriday))
-        Dim onSaturday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeeklySaturday))
+        Dim onSunday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Sunday))
+        Dim onMonday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Monday))
+        Dim onTuesday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Tuesday))
+        Dim onWednesday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Wednesday))
+        Dim onThursday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Thursday))
+        Dim onFriday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Friday))
+        Dim onSaturday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Saturday))
 
 
         Do
@@ -307,7 +307,7 @@ Partial Public Class SwitchSync
                 End If
             Loop
         ElseIf monthlyPartType = 1 Then 'Day interval
-            Dim weekOfMonth As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeekOfMonth))
+            Dim weekOfMonth As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekOrder))
             Dim monthlyPartTypeDayIntervals As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthlyPartTypeDayIntervals))
             ' Each pass finds the chosen day in the month of useThisDate, keeping its time of
             ' day. A result still before Now moves MonthInterval months on and is found again

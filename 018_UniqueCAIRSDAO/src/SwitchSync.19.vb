@@ -441,13 +441,13 @@ Partial Public Class SwitchSync
     Private Sub ParseReport(syncExistingArgs As SwitchSyncArgs)
         ' Parsing is progress step 1 of the 8 set in CESSwitchSyncHelper.TotalSteps.
         CESSwitchSyncHelper.UpdateMajorProgress(syncExistingArgs.SyncLogGuid, 1, "Parsing data from switch", syncExistingArgs.Performance)
-        UpdateServiceMessage("Parse out Report", Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.M)
+        UpdateServiceMessage("Parse out Report", Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
         Dim sr As New SwitchReports
         sr.Do_GetReportTable(syncExistingArgs)
     End Sub
 
     Private Sub PerformComparison(syncExistingArgs As SwitchSyncArgs)
-        UpdateServiceMessage("Perform Data Comparison", Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.M)
+        UpdateServiceMessage("Perform Data Comparison", Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
         ' The args initialisation must run before the comparison that uses them.
         Do_PerformComparison_InitSwitchSyncArgs(syncExistingArgs)
         Do_PerformComparison(syncExistingArgs)
@@ -456,7 +456,7 @@ Partial Public Class SwitchSync
     Private Sub SetStatusAsCompleted(syncLog As SwitchSyncLog, syncExistingArgs As SwitchSyncArgs)
         ' Step 8 of 8 marks the end of progress reporting.
         CESSwitchSyncHelper.UpdateMajorProgress(syncExistingArgs.SyncLogGuid, 8, "Sync complete", syncExistingArgs.Performance)
-        UpdateServiceMessage("Set To Complete", Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.M)
+        UpdateServiceMessage("Set To Complete", Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
         UpdateSyncStatus(syncLog, syncExistingArgs, Global.Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.Completed)
     End Sub
 
@@ -502,7 +502,7 @@ Partial Public Class SwitchSync
         Catch ex As Exception
             ' The short message goes into the status. The full exception text, including the
             ' stack trace, is appended to the sync details just after.
-            UpdateServiceMessage("Sync Failed: " & ex.Message, Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.E)
+            UpdateServiceMessage("Sync Failed: " & ex.Message, Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.None)
             UpdateSyncStatus(syncLog, syncExistingArgs, Global.Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.FailedSync, "Sync failed:" & vbCrLf & ex.Message)
             syncLog.UpdateSyncDetails(syncExistingArgs.SyncLogGuid, ex.ToString)
             Throw ex

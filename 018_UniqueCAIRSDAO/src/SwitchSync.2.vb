@@ -38,7 +38,7 @@ Partial Public Class SwitchSync
 
         'only need one record for primary key
         Dim oGroup As New Unique.Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-        oGroup.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchSync_EWSD_Port.Fields.SwitchSyncTableItemGUID.ToString(), "=", SyncTableItemGUID, DbType.Guid, ""))
+        oGroup.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchSync_EWSD_Port.Fields.GUID.ToString(), "=", SyncTableItemGUID, DbType.Guid, ""))
         Dim oDS As DataSet = DB.BuildDisplayDataByUserPrivileges("SwitchSync.List.CS2100PORTSYNC", m_UserPrivs, oGroup)
 
         ' No matching sync record means there is no sync table name to look up port details by, so

@@ -47,7 +47,7 @@ Partial Public Class SwitchSync
 
 		'Create the sync log record
 		Dim log As New SwitchSyncLog
-		UpdateServiceMessage("Compare Report Type: " & args.ReportType.ToString, NotificationLevel.Notice)
+		UpdateServiceMessage("Compare Report Type: " & args.ReportType.ToString, NotificationLevel.Standard)
 
 		' Each report type needs its own case; one without a handler throws instead of being
 		' skipped silently.
@@ -78,7 +78,7 @@ Partial Public Class SwitchSync
 	'Comparison and Auto Update Methods
 	Private Sub PerformPortSync(ByVal args As SwitchSyncArgs)
 		' Using disposes the comparison even when the comparison or the update throws.
-		Using compareBase As New ComparisonPortDetail(New PortDetailDataSync, args, "PortDetail.UPDATE.PerformSync")
+		Using compareBase As New ComparisonPortDetail(New Schema.PortDetailDataSync, args, "PortDetail.UPDATE.PerformSync")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, "PortDetail", "", Nothing)
 			'Log that this project type supports auto update 
@@ -113,7 +113,7 @@ Partial Public Class SwitchSync
 		End If
 	End Sub
 	Private Sub PerformNumberPlanSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonNumberPlanMain(New NumberPlanDataSync, args, "NumberPlan.UPDATE.PerformSync")
+		Using compareBase As New ComparisonNumberPlanMain(New Schema.NumberPlanDataSync, args, "NumberPlan.UPDATE.PerformSync")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, "NumberPlanMain", "", Nothing)
 			'Log that this project type supports auto update 
@@ -134,7 +134,7 @@ Partial Public Class SwitchSync
 	End Sub
 
 	Private Sub PerformNumberPlanListingSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonNumberPlanListing(New NumberPlanListingDataSync, args, "NumberPlanListing.UPDATE.PerformSync")
+		Using compareBase As New ComparisonNumberPlanListing(New Schema.NumberPlanListingDataSync, args, "NumberPlanListing.UPDATE.PerformSync")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, "NumberPlanListing", "", Nothing)
 			'Log that this project type supports auto update 
@@ -154,7 +154,7 @@ Partial Public Class SwitchSync
 
 	End Sub
 	Private Sub PerformHuntMemberSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonHuntGroupMember(New HuntGroupMemberDataSync, args, "NumberPlan.UPDATE.PerformSync")
+		Using compareBase As New ComparisonHuntGroupMember(New Schema.HuntGroupMemberDataSync, args, "NumberPlan.UPDATE.PerformSync")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, "SwitchHuntGroupMember", "", Nothing)
 			'Log that this project type supports auto update 
@@ -175,7 +175,7 @@ Partial Public Class SwitchSync
 
 	End Sub
 	Private Sub PerformConfiguredSetSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonConfiguredSet(New ConfiguredSetDataSync, args, "ConfiguredSetButtonDetails.UPDATE.PerformSync")
+		Using compareBase As New ComparisonConfiguredSet(New Schema.ConfiguredSetDataSync, args, "ConfiguredSetButtonDetails.UPDATE.PerformSync")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, "ConfiguredSetButtonDetails", args.DumpRange, m_ServiceLogHelper)
 			'Log that this project type supports auto update 
@@ -197,7 +197,7 @@ Partial Public Class SwitchSync
 
 	End Sub
 	Private Sub PerformFeatureKeyMapsSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonFeatureKeyMapFeatureIndex(New FeatureKeyMapDataSync, args, "FeatureKeyMapFeatureIndex.UPDATE.PERFORMSYNC")
+		Using compareBase As New ComparisonFeatureKeyMapFeatureIndex(New Schema.FeatureKeyMapDataSync, args, "FeatureKeyMapFeatureIndex.UPDATE.PERFORMSYNC")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, "FeatureKeyMapFeatIndex", "", Nothing)
 			'Log that this project type supports auto update 
@@ -217,7 +217,7 @@ Partial Public Class SwitchSync
 
 	End Sub
 	Private Sub PerformSwitchSpeedDialGroupSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonSwitchSpeedDialGroup(New SwitchSpeedDialGroupDataSync, args, "SwitchSpeedDialGroupView.UPDATE.PERFORMSYNC")
+		Using compareBase As New ComparisonSwitchSpeedDialGroup(New Schema.SwitchSpeedDialGroupDataSync, args, "SwitchSpeedDialGroupView.UPDATE.PERFORMSYNC")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, Unique.CAIRS.Common.Schema.SwitchSpeedDialGroupMember.TblName, "", Nothing)
 			'Log that this project type supports auto update 
@@ -259,7 +259,7 @@ Partial Public Class SwitchSync
 
 	End Sub
 	Private Sub PerformCallPickUpGroupSync(ByVal args As SwitchSyncArgs)
-		Using compareBase As New ComparisonCallPickUpGroup(New CallPickUpGroupDataSync, args, "CallPickUpGroupMember.UPDATE.PERFORMSYNC")
+		Using compareBase As New ComparisonCallPickUpGroup(New Schema.CallPickUpGroupDataSync, args, "CallPickUpGroupMember.UPDATE.PERFORMSYNC")
 			'Run Comparison
 			compareBase.DoComparison(args.ReportData, Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName, "", Nothing)
 			' Written in place of LogAutoUpdateMajorProgress, regardless of args.AutoUpdate.
@@ -290,10 +290,10 @@ Partial Public Class SwitchSync
 			' mentions an exception (any case) keep their state. Every other row is set to
 			' RecordState 1, the only state GetRecordsToSync selects. CByte throws if either
 			' state column is DBNull.
-			If CByte(row(SwitchSyncCommonFields.m_SyncState.ToString)) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique Then
+			If CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique Then
 			ElseIf CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = 2 Then
 			ElseIf CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = 3 Then
-			ElseIf row(SwitchSyncCommonFields.m_Detail.ToString).ToString.ToUpper.Contains("EXCEPTION") Then
+			ElseIf row(SwitchSyncCommonFields.Status.ToString).ToString.ToUpper.Contains("EXCEPTION") Then
 			Else
 				row(SwitchSyncCommonFields.Record_State.ToString) = 1
 			End If
@@ -388,10 +388,10 @@ Partial Public Class SwitchSync
 		' split the same row set on SyncState = Unique.
 		If recsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.UniqueRecordsOnly Then
 			DBCommand.AddRawSQLText(" AND ")
-			DBCommand.AddSQLExpression(SwitchSyncCommonFields.m_SyncState.ToString, "=", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
+			DBCommand.AddSQLExpression(SwitchSyncCommonFields.Record_State.ToString, "=", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
 		ElseIf recsToSync = DTO.Table.SwitchSyncProject.RecordsToSync.NonUniqueRecordsOnly Then
 			DBCommand.AddRawSQLText(" AND ")
-			DBCommand.AddSQLExpression(SwitchSyncCommonFields.m_SyncState.ToString, "<>", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
+			DBCommand.AddSQLExpression(SwitchSyncCommonFields.Record_State.ToString, "<>", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique, DbType.Int32)
 		End If
 
 		DBCommand.AddRawSQLText(" ORDER BY " & sort)
@@ -411,8 +411,8 @@ Partial Public Class SwitchSync
 		' it was.
 		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 2, DbType.Int32)
 		DBCommand.AddRawSQLText(",")
-		DBCommand.AddRawSQLText(SwitchSyncCommonFields.m_SyncState.ToString & "=")
-		DBCommand.AddSQLParameter(SwitchSyncCommonFields.m_SyncState.ToString, 0, DbType.Int32)
+		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
+		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 0, DbType.Int32)
 		DBCommand.AddRawSQLText(" WHERE ")
 		DBCommand.AddSQLExpression("GUID", "=", recordGuid, DbType.Guid)
 		MyDAOHelper.DB.ExecuteNonQuery(DBCommand.BuildDbCommand(True))
@@ -426,8 +426,8 @@ Partial Public Class SwitchSync
 		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
 		' Error means RecordState 3 plus the message in Detail; SyncState is left as it was.
 		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 3, DbType.Int32)
-		DBCommand.AddRawSQLText("," & SwitchSyncCommonFields.m_Detail.ToString & "=")
-		DBCommand.AddSQLParameter(SwitchSyncCommonFields.m_Detail.ToString, errorMessage, DbType.String)
+		DBCommand.AddRawSQLText("," & SwitchSyncCommonFields.Status.ToString & "=")
+		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Status.ToString, errorMessage, DbType.String)
 		DBCommand.AddRawSQLText(" WHERE ")
 		DBCommand.AddSQLExpression("GUID", "=", recordGuid, DbType.Guid)
 		MyDAOHelper.DB.ExecuteNonQuery(DBCommand.BuildDbCommand(True))
@@ -443,19 +443,19 @@ Partial Public Class SwitchSync
 		Dim _syncProjectGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
 
 		Dim _searchGrp_Root As New Group(SearchOperator.[AND])
-		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.fkSwitchSyncEWSD.ToString(), "=", _syncProjectGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
+		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.SwitchGUID.ToString(), "=", _syncProjectGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
 
 		' Out of sync covers InSync = False and InSync IS NULL, so ports with no result yet
 		' are listed here.
 		Dim _searchGrp_OutSyncLogic As New Group(SearchOperator.[OR])
-		_searchGrp_OutSyncLogic.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.InSync.ToString(), "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
-		_searchGrp_OutSyncLogic.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.InSync.ToString(), " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
+		_searchGrp_OutSyncLogic.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString(), "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
+		_searchGrp_OutSyncLogic.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString(), " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
 		_searchGrp_Root.AddGroupToSearch(_searchGrp_OutSyncLogic)
 
 		' Port-number order is the default passed to DoList_OrderByClause together with the
 		' model state.
-		Dim _OrderBy As String = " ORDER BY " & SwitchSync_EWSD_Port.Fields.PortNumberSwitch.ToString()
+		Dim _OrderBy As String = " ORDER BY " & SwitchSync_EWSD_Port.Fields.Port_Name.ToString()
 
 		Dim _dao As DAOBase = New DAOBase(Nothing)
 		_OrderBy = _dao.DoList_OrderByClause(p_modelState, _OrderBy)
@@ -474,11 +474,11 @@ Partial Public Class SwitchSync
 		Dim _syncProjectGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
 
 		Dim _searchGrp_Root As New Group(SearchOperator.[AND])
-		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.fkSwitchSyncEWSD.ToString(), "=", _syncProjectGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
+		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.SwitchGUID.ToString(), "=", _syncProjectGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
 		' Only InSync = True; ports with a NULL InSync show only in the out-of-sync list.
-		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.InSync.ToString(), "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
+		_searchGrp_Root.AddItemToSearch(New Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString(), "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
 
-		Dim _OrderBy As String = " ORDER BY " & SwitchSync_EWSD_Port.Fields.PortNumberSwitch.ToString()
+		Dim _OrderBy As String = " ORDER BY " & SwitchSync_EWSD_Port.Fields.Port_Name.ToString()
 		Dim _dao As DAOBase = New DAOBase(Nothing)
 		_OrderBy = _dao.DoList_OrderByClause(p_modelState, _OrderBy)
 

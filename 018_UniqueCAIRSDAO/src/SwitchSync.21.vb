@@ -126,10 +126,10 @@ Public Partial Class SwitchSync
                             ' contain. False is used for dump ports that are new or differ, and
                             ' True for exact matches.
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = DBNull.Value
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = CairsPort
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name)) = CairsPort
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = CairsCardType
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = CairsStartType
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.DataSame)) = CByte(0)
 
 
                             dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
@@ -143,10 +143,10 @@ Public Partial Class SwitchSync
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.GUID)) = newRowGuid
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.SwitchGUID)) = m_SwitchGUID
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = DBNull.Value
-                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = CairsPort
+                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name)) = CairsPort
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = CairsCardType
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = CairsStartType
-                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
+                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.DataSame)) = CByte(0)
 
                         dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
 
@@ -194,10 +194,10 @@ Public Partial Class SwitchSync
                             ' card type and start type both match the dump, and False when either
                             ' differs. Only the mismatch is counted.
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = StartTypeFound
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = reportPort
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name)) = reportPort
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = reportCardtype
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = reportStartUp
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.DataSame)) = CByte(0)
                             dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
                             If StartTypeFound = False Then
                                 itemcount = itemcount + 1
@@ -208,10 +208,10 @@ Public Partial Class SwitchSync
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.GUID)) = newRowGuid
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.SwitchGUID)) = m_SwitchGUID
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = False
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = reportPort
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name)) = reportPort
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = reportCardtype
                             drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = reportStartUp
-                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
+                            drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.DataSame)) = CByte(0)
                             dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
                             itemcount = itemcount + 1
                         End If
@@ -224,10 +224,10 @@ Public Partial Class SwitchSync
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.GUID)) = newRowGuid
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.SwitchGUID)) = m_SwitchGUID
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = False
-                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)) = reportPort
+                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name)) = reportPort
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type)) = reportCardtype
                         drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType)) = reportStartUp
-                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.Synchronized)) = CByte(0)
+                        drNewSwitchSyncPort(SwitchSyncDataPort.Fn(Schema.SwitchSync_EWSD_Port.Fields.DataSame)) = CByte(0)
                         dtSwitchSyncDataPort.Rows.Add(drNewSwitchSyncPort)
                         itemcount = itemcount + 1
 
@@ -354,7 +354,7 @@ Public Partial Class SwitchSync
         Dim outOfSync As Integer = GetOutOfSyncCount(SwitchGUID, SyncType)
 
         p_modelState.HashTable.Add("OutofSyncCount", outOfSync - 1)
-        p_modelState.HashTable.Add("StatusCode", Common.Schema.SwitchRequest.ProcessStatus.Success)
+        p_modelState.HashTable.Add("StatusCode", DTO.Table.SwitchRequest.ProcessStatus.Completed)
         p_modelState.HashTable.Add("RequestId", Guid.NewGuid())
 
 
@@ -381,7 +381,7 @@ Public Partial Class SwitchSync
             Do_GetPortGroup(p_modelState)
             Dim portGroupGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
             EWSD_SavePortMultipleRecords(p_modelState, dtSwitchSyncDataPort, SwitchGUID, portGroupGUID)
-            p_modelState.HashTable("StatusCode") = Common.Schema.SwitchRequest.ProcessStatus.Success
+            p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.Completed
             SaveDataSyncLog(p_modelState, SwitchGUID, dtSwitchSyncDataPort.Rows.Count, SyncType)
 
         End If
@@ -416,7 +416,7 @@ Public Partial Class SwitchSync
         Dim NewValue As String = ""
 
         For Each drSwitchSync As DataRow In dtSwitchSyncDataPort.Rows
-            CairsPorts = CType(drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port)), String)
+            CairsPorts = CType(drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name)), String)
 
             CairsPortFound = False
 
@@ -466,13 +466,13 @@ Public Partial Class SwitchSync
 
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.GUID)) = Guid.NewGuid()
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.PortGroupGUID)) = portGroupGUID
-                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port_Name)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port))
+                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Port_Name)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name))
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Card_Type)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.Card_Type))
 
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.StartTypeString)) = drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.StartType))
 
                 ' New ports start with StartOption Stop and no override of the port default.
-                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Start_Option)) = Schema.PortDetail.StartOption.Stop
+                drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.Start_Option)) = Schema.PortDetail.StartOption.OFF
                 drNewPortDetail(cairsPortsDetailData.Fn(Schema.PortDetail.Fields.OverridePortDefault)) = False
                 dtcairsPortDetail.Rows.Add(drNewPortDetail)
 
@@ -500,7 +500,7 @@ Public Partial Class SwitchSync
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.SwitchGUID)) = switchGUID
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.SyncType)) = SyncType
             ' The local time of the server is recorded.
-            drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.TimeStamp)) = Now()
+            drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.Date_Time)) = Now()
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.User_Name)) = dtUser.UserName
 
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.NewValue)) = NewValue

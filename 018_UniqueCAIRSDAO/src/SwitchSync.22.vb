@@ -76,7 +76,7 @@ Partial Public Class SwitchSync
     ' request details Manual.
     SaveDataSyncLog(p_modelState, switchGUID, DTO.Table.SwitchRequest.ProcessStatus.SwitchUpdated, reportStatusCode)
 
-    Dim iSwitchType As Byte = Unique.Common.Enums.EnumSwitchType.EWSD
+    Dim iSwitchType As Byte = DTO.Table.Switch.SwitchType.EWSD
     p_modelState.HashTable.Add("switchType", iSwitchType)
     p_modelState.HashTable.Add("DELETE", True)
     ' The port detail rows are passed to the import log while they still exist, so the log holds
@@ -113,13 +113,13 @@ Partial Public Class SwitchSync
     ' Out-of-sync means InSync is False or NULL. Either condition is enough, and it is combined
     ' with the switch filter by And.
     Dim inSync As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.Or)
-    inSync.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_Port.Fields.InSync.ToString, "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
-    inSync.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_Port.Fields.InSync.ToString, " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
+    inSync.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_Port.Fields.DataSame.ToString, "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
+    inSync.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_Port.Fields.DataSame.ToString, " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
     completeACLGroup.AddGroupToSearch(inSync)
 
     ' The default order is key map, then button number. DoList_OrderByClause receives it along
     ' with the model state.
-    sqlOrderBy = " ORDER BY " & Schema.SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap.ToString
+    sqlOrderBy = " ORDER BY " & Schema.SwitchSync_EWSD_KeyFeature.Fields.FKMName.ToString
     sqlOrderBy &= ", " & Schema.SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber.ToString
 
     Dim dao As New DAOBase(Nothing)
@@ -142,9 +142,9 @@ Partial Public Class SwitchSync
     Dim completeACLGroup As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(SearchOperator.And)
     completeACLGroup.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", guid, DbType.Guid, "", SimpleSqlFunctionType.None))
     ' Only rows explicitly True are listed. NULL rows appear only in the out-of-sync list.
-    completeACLGroup.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.InSync.ToString, "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
+    completeACLGroup.AddItemToSearch(New Item(Schema.SwitchSync_EWSD_KeyFeature.Fields.DataSame.ToString, "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
 
-    sqlOrderBy = " ORDER BY " & Schema.SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap.ToString
+    sqlOrderBy = " ORDER BY " & Schema.SwitchSync_EWSD_KeyFeature.Fields.FKMName.ToString
     sqlOrderBy &= ", " & Schema.SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber.ToString
 
     Dim dao As New DAOBase(Nothing)
@@ -203,7 +203,7 @@ Partial Public Class SwitchSync
       End If
 
       'Get the latest dump data from GPIP
-      Dim iSyncTypeID As Byte = CAIRS.Common.Enums.EnumSyncTypes.KeyFeature
+      Dim iSyncTypeID As Byte = Schema.DataSync.EWSDSyncType.FKM_Sync
       Dim dtGPIPData As DataTable = GetSwitchDumpData(m_SwitchGUID, iSwitchTypeID, iSyncTypeID)
       'This fucntion bring the List of Key Feature available for a switch
       Dim dtCairsLatestData As DataTable = GetCairsKeyFeature_Switch()
@@ -228,9 +228,9 @@ Partial Public Class SwitchSync
         'Check if there is Key Feature data in Cairs Table but not in GPIP
         If dtCairsLatestData.Rows.Count > 0 Then
           For Each drCairsData As DataRow In dtCairsLatestData.Rows
-            Dim cairsFeatureKeyMap As String = CStr(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.FeatureKeyMap)))
+            Dim cairsFeatureKeyMap As String = CStr(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.FKMName)))
             Dim cairsButtonNumber As Byte = CByte(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.ButtonNumber)))
-            FeatureKeyMap = CStr(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.KeyFeatureMapName)))
+            FeatureKeyMap = CStr(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.FKMName)))
             FeatureName = CStr(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.KeyFeatureName)))
             OutOFSync = CBool(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.OutOfSync)))
             InSync = CBool(drCairsData(Key.Fn(View.SwitchSyncKeyFeatureList.Fields.Insync)))
@@ -257,12 +257,12 @@ Partial Public Class SwitchSync
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
                 ' InSync stays NULL for rows found only in CAIRS. The out-of-sync list filters
                 ' on False or NULL so that these still show.
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = DBNull.Value
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = cairsFeatureKeyMap
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = DBNull.Value
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = cairsFeatureKeyMap
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber)) = cairsButtonNumber
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyFeature)) = FeatureKeyMap
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = FeatureKeyMap
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.OutOfSync)) = OutOFSync
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyInSync)) = InSync
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = InSync
                 dtSS.Rows.Add(drSS)
                 RecCount = RecCount + 1
               End If
@@ -272,12 +272,12 @@ Partial Public Class SwitchSync
               drSS = dtSS.NewRow
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = DBNull.Value
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = cairsFeatureKeyMap
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = DBNull.Value
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = cairsFeatureKeyMap
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber)) = cairsButtonNumber
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyFeature)) = FeatureKeyMap
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = FeatureKeyMap
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.OutOfSync)) = OutOFSync
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyInSync)) = InSync
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = InSync
               dtSS.Rows.Add(drSS)
               RecCount = RecCount + 1
             End If
@@ -301,7 +301,7 @@ Partial Public Class SwitchSync
             If dtCairsLatestData.Rows.Count > 0 Then
               Dim IsPresentInCairs As Boolean = False
               Dim IsupdatedInCairs As Boolean = False
-              Dim findSelectSwitchSyncKeyFeatureQuery As String = "[" & View.SwitchSyncKeyFeatureList.Fields.FeatureKeyMap.ToString & "]= '" & gpipFeatureKeyMap.ToString.Replace("'", "''") & "'"
+              Dim findSelectSwitchSyncKeyFeatureQuery As String = "[" & View.SwitchSyncKeyFeatureList.Fields.FKMName.ToString & "]= '" & gpipFeatureKeyMap.ToString.Replace("'", "''") & "'"
               findSelectSwitchSyncKeyFeatureQuery &= " and [" & View.SwitchSyncKeyFeatureList.Fields.ButtonNumber.ToString & "]= '" & gpipButtonNumber.ToString & "'"
               findSelectSwitchSyncKeyFeatureQuery &= " and [" & View.SwitchSyncKeyFeatureList.Fields.KeyFeatureName.ToString & "]= '" & gpipFeatureName.ToString.Replace("'", "''") & "'"
               Dim drArray() As DataRow = dtCairsLatestData.Select(findSelectSwitchSyncKeyFeatureQuery)
@@ -322,12 +322,12 @@ Partial Public Class SwitchSync
                 drSS = dtSS.NewRow
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = IsupdatedInCairs
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = gpipFeatureKeyMap
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = IsupdatedInCairs
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = gpipFeatureKeyMap
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber)) = gpipButtonNumber
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyFeature)) = gpipFeatureName
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = gpipFeatureName
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.OutOfSync)) = gpipOutOfSync
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyInSync)) = gpipInSync
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = gpipInSync
                 dtSS.Rows.Add(drSS)
                 If IsupdatedInCairs = False Then
                   RecCount = RecCount + 1
@@ -338,12 +338,12 @@ Partial Public Class SwitchSync
                 drSS = dtSS.NewRow
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = False
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = gpipFeatureKeyMap
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = False
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = gpipFeatureKeyMap
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber)) = gpipButtonNumber
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyFeature)) = gpipFeatureName
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = gpipFeatureName
                 drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.OutOfSync)) = gpipOutOfSync
-                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyInSync)) = gpipInSync
+                drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = gpipInSync
                 dtSS.Rows.Add(drSS)
                 RecCount = RecCount + 1
               End If
@@ -353,12 +353,12 @@ Partial Public Class SwitchSync
               drSS = dtSS.NewRow
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.GUID)) = Guid
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)) = m_SwitchGUID
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.InSync)) = False
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FeatureKeyMap)) = gpipFeatureKeyMap
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = False
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = gpipFeatureKeyMap
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber)) = gpipButtonNumber
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyFeature)) = gpipFeatureName
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKMName)) = gpipFeatureName
               drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.OutOfSync)) = gpipOutOfSync
-              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyInSync)) = gpipInSync
+              drSS(oSWSyncKeyFeature.Fn(SwitchSync_EWSD_KeyFeature.Fields.DataSame)) = gpipInSync
               dtSS.Rows.Add(drSS)
               RecCount = RecCount + 1
             End If
@@ -403,10 +403,10 @@ Partial Public Class SwitchSync
     Dim drSWSyncKeyFeature As DataRow = dtSWSyncKeyFeature.Rows(0)
     Dim switchGUID As Guid = CType(drSWSyncKeyFeature(oSWSyncKeyFeature.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID)), Guid)
 
-    Dim iSyncTypeID As Byte = CByte(CAIRS.Common.Enums.EnumSyncTypes.KeyFeature)
+    Dim iSyncTypeID As Byte = CByte(Schema.DataSync.EWSDSyncType.FKM_Sync)
 
     'We know the sync type here, so put it in the hash table.
-    Dim iSwitchType As Byte = Unique.Common.Enums.EnumSwitchType.EWSD
+    Dim iSwitchType As Byte = DTO.Table.Switch.SwitchType.EWSD
     p_modelState.HashTable.Add("switchType", iSwitchType)
 
     'Handle multiple table instance create, update, changed, or not in GPIP anymore.

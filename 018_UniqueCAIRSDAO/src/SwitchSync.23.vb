@@ -19,7 +19,7 @@ Partial Public Class SwitchSync
 
     Dim FeatureGUID As Guid = CType(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.FeatureGUID)), Guid)
     Dim KeyPressed As String = CStr(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.KeyPressed)))
-    Dim ButtonNum As Int16 = CShort(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonNum)))
+    Dim ButtonNum As Int16 = CShort(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonNumber)))
     Dim FeatureNo As String = CStr(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerFeatureNumber)))
     Dim ServiceName As String = CStr(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerItemDescr)))
     Dim isFreeOfCharge As Boolean = CBool(row(cairsKeyFeatureListScm.Fn(Common.Schema.View.SwitchSyncKeyFeatureList.Fields.IsFreeOfCharge)))
@@ -145,7 +145,7 @@ Partial Public Class SwitchSync
         fkmGUID = Guid.NewGuid()
         '--record the fofkm data and get fkmGUID
         rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)) = fkmGUID
-        rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.SwitchGUID, False)) = switchGUID
+        rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID, False)) = switchGUID
         rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.KeyPressed, False)) = KeyPressed
         dtFKM.Rows.Add(rowFKM)
         ' The key map is saved before the index row that references fkmGUID.
@@ -156,9 +156,9 @@ Partial Public Class SwitchSync
 
       ' The new index row reuses fkmFeatureGUID as its key, so a later call with the same GUID
       ' takes the edit path.
-      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapFeatureIndexGUID, False)) = fkmFeatureGUID
-      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID, False)) = fkmGUID
-      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ButtonNum, False)) = ButtonNum
+      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.GUID, False)) = fkmFeatureGUID
+      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID, False)) = fkmGUID
+      rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.Button_Number, False)) = ButtonNum
       '-- button type = hard key = default
       rowFeatKmapFeatInd(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.Button_Type, False)) = 0
 
@@ -200,7 +200,7 @@ Partial Public Class SwitchSync
       Me.Save_EWSD_KeyFeatureMultipleRecords(p_modelState, dtSwitchSync, switchGUID)
 
       ' Set only after the save returns, so an exception leaves the earlier status in place.
-      p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.eSyncSuccessful
+      p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.FinishedSuccessful
 
       ' The count logged is the number of sync rows handled in this pass.
       SaveDataSyncLog(p_modelState, switchGUID, dtSwitchSync.Rows.Count, switchSchemaType)
@@ -283,8 +283,8 @@ Partial Public Class SwitchSync
         KeyPressed = CType(row(keyFeatureScm.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.KeyPressed, False)), String)
 
         '--2. get switchfeaturecode
-        ButtonNumber = CType(row(keyFeatureScm.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.ButtonNum, False)), Int16)
-        FeatureNo = CType(row(keyFeatureScm.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.FeatureNo, False)), String)
+        ButtonNumber = CType(row(keyFeatureScm.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber, False)), Int16)
+        FeatureNo = CType(row(keyFeatureScm.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.Feature_Name, False)), String)
         isFreeOfCharge = CType(row(keyFeatureScm.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.isFreeOfCharge, False)), Boolean)
         ' IsEditMode holds the row's ServiceActive flag. It is written only to ServiceActive and
         ' to the log.
@@ -371,7 +371,7 @@ Partial Public Class SwitchSync
           rowFKM = dtFKM.NewRow()
           fkmGUID = Guid.NewGuid()
           rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)) = fkmGUID
-          rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.SwitchGUID, False)) = switchGUID
+          rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID, False)) = switchGUID
           rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.KeyPressed, False)) = KeyPressed
 
           dtFKM.Rows.Add(rowFKM)
@@ -389,9 +389,9 @@ Partial Public Class SwitchSync
           Me.UpdateFeatureKeyMapFeatIndexTable(dtFKM_Index)
         Else
           rowFKM_Index = dtFKM_Index.NewRow()
-          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapFeatureIndexGUID, False)) = Guid.NewGuid()
-          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID, False)) = fkmGUID
-          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.ButtonNum, False)) = ButtonNumber
+          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.GUID, False)) = Guid.NewGuid()
+          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID, False)) = fkmGUID
+          rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.Button_Number, False)) = ButtonNumber
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.Button_Type, False)) = 0
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.SwitchFeatureCodeGUID, False)) = featureGUID
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.IsFree, False)) = isFreeOfCharge
@@ -407,9 +407,9 @@ Partial Public Class SwitchSync
 
         '--CREATE IMPORT LOG
         p_Descr = Schema.View.SwitchSyncKeyFeatureList.Fields.KeyPressed.ToString & " = " & KeyPressed
-        p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonNum.ToString & " = " & CStr(ButtonNumber)
+        p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ButtonNumber.ToString & " = " & CStr(ButtonNumber)
         ' Always logged as a hard key, matching ButtonType 0 on new rows.
-        p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.Button_Type.ToString & " = " & (DTO.Table.SetTypeButton.ButtonType.eHard).ToString
+        p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.Button_Type.ToString & " = " & (DTO.Table.SetTypeButton.ButtonType.Standard).ToString
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerFeatureNumber.ToString & " = " & fkmManufacturer_FeatureName
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.ManufacturerItemDescr.ToString & " = " & FeatureNo
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.IsFreeOfCharge.ToString & " = " & isFreeOfCharge.ToString
@@ -417,13 +417,13 @@ Partial Public Class SwitchSync
         p_Descr &= ", " & Schema.View.SwitchSyncKeyFeatureList.Fields.FeatureChangeType.ToString & " = " & CStr(1) 'NEW FEATURE
 
         rowNewFeatureImportLog = dtNewFeatureImportLog.NewRow()
-        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.LogGUID, False)) = Guid.NewGuid()
+        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.GUID, False)) = Guid.NewGuid()
         rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.SwitchGUID, False)) = switchGUID
-        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.LogType, False)) = featureChangeType
+        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.SyncType, False)) = featureChangeType
         ' Now is local time.
-        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.LogTime, False)) = Now
+        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.Date_Time, False)) = Now
         rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.User_Name, False)) = userDetails.UserName
-        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.Description, False)) = p_Descr
+        rowNewFeatureImportLog(syncImportLogScm.Fn(Schema.SwitchSyncImportLog.Fields.DataImported, False)) = p_Descr
         dtNewFeatureImportLog.Rows.Add(rowNewFeatureImportLog)
 
         ' The flag is set only in memory. It is persisted with the whole table after the loop.
@@ -456,11 +456,11 @@ Partial Public Class SwitchSync
 
     ' The key map GUID is captured now because the index row that holds it is deleted further
     ' down.
-    Dim featureKeymapGUID As Guid = CType(rowFKM(featureKeyMapFeatIndexScm.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FeatureKeyMapGUID, False)), Guid)
+    Dim featureKeymapGUID As Guid = CType(rowFKM(featureKeyMapFeatIndexScm.Fn(Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID, False)), Guid)
     Dim switchSchemaType As Byte = 101
 
     ' Both values are placed in the model state before it is passed to SaveDataSyncLog.
-    p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.eRecordsUpdated
+    p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.SwitchUpdated
     p_modelState.HashTable("RequestDetails") = "Manual"
 
     SaveDataSyncLog(p_modelState, SwitchGUID, 1, switchSchemaType)

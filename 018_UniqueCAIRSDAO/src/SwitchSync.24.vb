@@ -243,8 +243,8 @@ Partial Public Class SwitchSync
         ' A port counts as out of sync when InSync is False or NULL. This OR group is then ANDed
         ' with the switch filter.
         Dim lSearchPort As New Search.Group(Search.SearchOperator.Or)
-        lSearchPort.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.InSync.ToString, "=", "False", DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
-        lSearchPort.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.InSync.ToString, " IS ", DBNull.Value, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
+        lSearchPort.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString, "=", "False", DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
+        lSearchPort.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString, " IS ", DBNull.Value, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
 
         lSearchSD.AddGroupToSearch(lSearchPort)
 
@@ -270,7 +270,7 @@ Partial Public Class SwitchSync
 
         ' Only True matches on the set device's own InSync field. NULL does not match, and the
         ' out-of-sync list filters on the port field instead.
-        lSearchSD.AddItemToSearch(New Search.Item(SwitchSync_EWSD_SetDevice.Fields.InSync.ToString, "=", "True", DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
+        lSearchSD.AddItemToSearch(New Search.Item(SwitchSync_EWSD_SetDevice.Fields.DataSame.ToString, "=", "True", DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
 
         lSort = " ORDER BY " & SwitchSync_EWSD_SetDevice.Fields.DeviceName.ToString & "," & SwitchSync_EWSD_SetDevice.Fields.KF.ToString
         Dim lDao As New DAOBase(Nothing)

@@ -85,7 +85,7 @@ Partial Public Class SwitchSync
         ' An Update for button 0 or 1 empties the loaded set row, so the create branch below
         ' runs and builds a new SetMain with a fresh GUID even when one was found. A button 0
         ' update on a card other than StandardWS therefore reaches the button 1 throw below.
-        If status = SwitchDataStatus.Update And ButtonNum < 2 Then
+        If status = SwitchDataStatus.ModifyRec And ButtonNum < 2 Then
             dtDevice.Clear()
         End If
 
@@ -221,7 +221,7 @@ Partial Public Class SwitchSync
                 ' This assumes the chosen button already has a directory line. With none,
                 ' Rows(0) throws.
                 Dim dr As DataRow = dtDevNumPlist.Rows(0)
-                PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineProperties_GUID))
+                PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirLinePropsGUID))
                 Dim dsNumPProp As DataTable = GetDirectoryLineProperties_GUID(PropertyGUID)
                 Dim drNumPProp As DataRow = dsNumPProp.Rows(0)
                 ' Unlike the create paths, which leave these columns as the blank row has
@@ -302,7 +302,7 @@ Partial Public Class SwitchSync
                 ' This assumes the chosen button already has a directory line. With none,
                 ' Rows(0) throws.
                 Dim dr As DataRow = dtDevNumPlist.Rows(0)
-                PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineProperties_GUID))
+                PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirLinePropsGUID))
                 Call SetDeviceDeletePrimaryListingInfo(drSetDevice, dtSetButton, ButtonGuid, PropertyGUID)
                 Dim dsNumPProp As DataTable = GetDirectoryLineProperties_GUID(PropertyGUID)
                 Dim drNumPProp As DataRow = dsNumPProp.Rows(0)
@@ -395,13 +395,13 @@ Partial Public Class SwitchSync
                     dtDevNumPlist = GetDirectoryLine_SetButtonGUID(SetButtonGUID)
                     Dim dr As DataRow = dtDevNumPlist.Rows(0)
                     Dim NumberPlanGUID As Guid = GuidHelper.ObjectToGuid(dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DeviceGuid)), dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)))
-                    PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineProperties_GUID))
+                    PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirLinePropsGUID))
                     ' DeviceGuid is overwritten only when SwitchGUID2 is set. NumberPlanGuid
                     ' is always replaced with the row's listing GUID.
                     If SwitchGUID2 <> Guid.Empty Then
                         dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DeviceGuid)) = SwitchGUID2
                     End If
-                    dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanGuid)) = NPListingGUID  '--22951
+                    dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) = NPListingGUID  '--22951
                     UpdateDirectoryLineTable(dtDevNumPlist)
                     Dim dsNumPProp As DataTable = GetDirectoryLineProperties_GUID(PropertyGUID)
                     If dsNumPProp.Rows.Count > 0 Then

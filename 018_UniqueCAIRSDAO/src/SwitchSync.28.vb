@@ -80,7 +80,7 @@ Partial Class SwitchSync
         If dtDirectoryLine.Rows.Count > 0 Then
             drDirectoryLine = dtDirectoryLine.Rows(0)
             Dim directoryLine_GUID As System.Guid = drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID))
-            directoryLine_DirLinePropsGUID = drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineProps_GUID))
+            directoryLine_DirLinePropsGUID = drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID))
         End If
 
         dtCallPickUpGroupMember = GetCallPickUpGroupMember_SetButtonGUID(setButton_GUID)
@@ -223,7 +223,7 @@ Partial Class SwitchSync
                 intercomGroup_GUID = System.Guid.NewGuid
                 drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.GUID)) = intercomGroup_GUID
                 drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.SwitchGUID)) = Switch_GUID
-                drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.GroupName)) = groupNumber
+                drIntercomGroup(intercomGroup.Fn(Unique.CAIRS.Common.Schema.IntercomGroup.Fields.Intercom_Name)) = groupNumber
                 dtIntercomGroup.Rows.Add(drIntercomGroup)
                 'add intercomGroup table
                 UpdateIntercomGroupTable(dtIntercomGroup)
@@ -461,7 +461,7 @@ Partial Class SwitchSync
             drDirectoryLine = dtDirectoryLine.Rows(0)
             directoryLine_GUID = setMain_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryNumber_GUID)) = directoryNumber_GUID
-            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineProps_GUID)) = directoryLineProperties_GUID
+            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID)) = directoryLineProperties_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.HideNumberFromCallerID)) = hideNumberFromCallerID
             ' On update, the pilot is set only when it differs from the main device and is not
             ' empty. An existing pilot value is left as is in both other cases.
@@ -481,7 +481,7 @@ Partial Class SwitchSync
                 drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.PilotNumber_DirectoryNumber_GUID)) = pilotNumber_GUID
             End If
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.SetButtonGUID)) = setButton_GUID
-            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineProps_GUID)) = directoryLineProperties_GUID
+            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID)) = directoryLineProperties_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.HideNumberFromCallerID)) = hideNumberFromCallerID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.Install_Date)) = installDate
             dtDirectoryLine.Rows.Add(drDirectoryLine)
@@ -510,7 +510,7 @@ Partial Class SwitchSync
         ' With no rows, StatusCode is not set and no sync log is written.
         If dtMultiSwitchSync.Rows.Count > 0 Then
             EWSD_SaveSetDeviceMultipleRecords(p_modelState, dtMultiSwitchSync, switchGroup_GUID, newSwitchDataSyncLogKey)
-            p_modelState.HashTable("StatusCode") = Unique.DTO.Table.SwitchRequest.ProcessStatus.Successful
+            p_modelState.HashTable("StatusCode") = Unique.DTO.Table.SwitchRequest.ProcessStatus.FinishedSuccessful
             ' A Nothing field also compares equal to "", so no notice is added when no new
             ' feature codes were created.
             If m_FeatureInfo <> "" Then

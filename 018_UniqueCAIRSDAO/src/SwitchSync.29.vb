@@ -54,7 +54,7 @@ Partial Public Class SwitchSync
                 'Get necessary values from SwitchSyncSignalingSet for our switch only and where datesame = false
                 importGUID = If(importGUIDRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.GUID)) Is Nothing, Nothing, CType(importGUIDRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.GUID)), Guid))
                 ImportedDataStatus = CType(importGUIDRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.DataStatus)), Unique.CAIRS.Common.Schema.DataSync.SwitchDataStatus)
-                If (ImportedDataStatus = Schema.DataSync.SwitchDataStatus.Update) Then
+                If (ImportedDataStatus = Schema.DataSync.SwitchDataStatus.ModifyRec) Then
 
                     'Find matching records in CAIRS primary tables. 
                     status = Me.GetSwitch_EWSD_SetDeviceRecords(p_modelState, importGUID, switchGUID, dsCairs, True)
@@ -72,7 +72,7 @@ Partial Public Class SwitchSync
                             setDeviceSingleRow = setDevice.Rows(0)
                             setDeviceImportSingleRow = setDeviceImport.Rows(0)
 
-                            numberOfMatchingCairs = Trim(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port)))
+                            numberOfMatchingCairs = Trim(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name)))
                             numberOfMatchingImport = Trim(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Directory_Number)))
                             ' CType to Byte throws when the button number is over 255 or not
                             ' numeric, and the row is then skipped by the catch below.
@@ -98,11 +98,11 @@ Partial Public Class SwitchSync
                                 DirectoryExtension = Trim(setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)))
                             End If
 
-                            setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.NumberMatching)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port))
+                            setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.NumberMatching)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name))
                             setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Directory_Number))
 
                             setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.MpNode)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.MpNode))
-                            setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonPosition)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.ButtonPosition))
+                            setDeviceSingleRow(viewSSSetDevice.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ButtonPosition)) = setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.Button_Number))
 
                             importParentGUID = GuidHelper.ObjectToGuid(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.ParentButtonGUID)))
                             importLastSyncSet = GuidHelper.ObjectToGuid(setDeviceImportSingleRow(tblSSSetDevice.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.LastSyncSwitchSetGUID)))
@@ -252,7 +252,7 @@ Partial Public Class SwitchSync
         p_modelState.HashTable("OutofSyncCount") = outOfSync - 1
 
         'This sets the statuscode equal to 'completed with warnings'  So therefore no warning email is sent
-        p_modelState.HashTable("StatusCode") = Unique.DTO.Table.SwitchRequest.ProcessStatus.CompletedWithWarning
+        p_modelState.HashTable("StatusCode") = Unique.DTO.Table.SwitchRequest.ProcessStatus.CompletedWithWarnings
         ' A new request id is made on each call, so every reservation gets its own sync log
         ' entry.
         p_modelState.HashTable("RequestId") = System.Guid.NewGuid
@@ -333,7 +333,7 @@ Partial Public Class SwitchSync
 
         Dim r As New Schema.SwitchSync_EWSD_SetDevice
         Dim s1 As String = Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID.ToString
-        Dim s2 As String = Schema.SwitchSync_EWSD_SetDevice.Fields.Port.ToString
+        Dim s2 As String = Schema.SwitchSync_EWSD_SetDevice.Fields.Port_Name.ToString
         Dim s3 As String = Schema.SwitchSync_EWSD_SetDevice.Fields.MDFData.ToString
 
         Dim oHelper As New DAOHelper
@@ -450,7 +450,7 @@ Partial Public Class SwitchSync
         Dim status As Byte = 0
         Dim dt As System.Data.DataTable
         Dim dt2 As System.Data.DataTable
-        dt = Me.GetSwitchSync_EWSD_SetDevice_SwitchGUID_DirectoryNumber_ButtonNum_Status(switchGUID, dn, buttonNumber, CType(Schema.DataSync.SwitchDataStatus.Insertion, String))
+        dt = Me.GetSwitchSync_EWSD_SetDevice_SwitchGUID_DirectoryNumber_ButtonNum_Status(switchGUID, dn, buttonNumber, CType(Schema.DataSync.SwitchDataStatus.AddRec, String))
         ' Clone copies only the schema, so dt2 starts empty with the same columns and any
         ' primary key. Merge then adds rows from both lookups, and a row found by both appears
         ' once only when a primary key is set.
@@ -458,7 +458,7 @@ Partial Public Class SwitchSync
         If dt.Rows.Count > 0 Then
             dt2.Merge(dt)
         End If
-        dt = Me.GetSwitchSync_EWSD_SetDevice_SwitchGUID_PortName_ButtonNum_Status(switchGUID, portName, buttonNumber, CType(Schema.DataSync.SwitchDataStatus.Insertion, String))
+        dt = Me.GetSwitchSync_EWSD_SetDevice_SwitchGUID_PortName_ButtonNum_Status(switchGUID, portName, buttonNumber, CType(Schema.DataSync.SwitchDataStatus.AddRec, String))
         If dt.Rows.Count > 0 Then
             dt2.Merge(dt)
         End If

@@ -157,7 +157,7 @@ Partial Public Class SwitchSync : Implements IDAOHandler
     Dim displayHelper As New DisplayBuilderHelper
 
     ' The rows come back already filtered by the user's privileges and sorted by CLLI.
-    Dim switchSyncData As DataSet = displayHelper.BuildDisplayDataByUserPrivileges("SwitchSync.List", m_UserPrivs, String.Concat("ORDER BY ", Schema.Switch.Fields.CLLI.ToString), Nothing, Nothing)
+    Dim switchSyncData As DataSet = displayHelper.BuildDisplayDataByUserPrivileges("SwitchSync.List", m_UserPrivs, String.Concat("ORDER BY ", Schema.Switch.Fields.Switch_Name.ToString), Nothing, Nothing)
     p_modelState.HashTable("DataSet") = switchSyncData
   End Sub
 

@@ -51,7 +51,7 @@ Partial Public Class SwitchSync
         Dim outOfSyncSetDeviceRecs As DataTable = GetSwitchSync_EWSD_SetDevice_SwitchGUID_DirectoryNumber_ButtonNum_Status(swGUID, sDirectoryNumber, ButtonNumber, encodeEventStatus.OpenForProcessing)
 
         If outOfSyncSetDeviceRecs.Rows.Count > 0 Then
-            Dim setGUID As System.Guid = outOfSyncSetDeviceRecs.Rows(0).Item(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Set_GUID))
+            Dim setGUID As System.Guid = outOfSyncSetDeviceRecs.Rows(0).Item(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.SetMainGUID))
 
             possibleSetMainMates = GetSwitchSyncNSetDeviceList_SetGUID(setGUID)
             If possibleSetMainMates.Rows.Count > 0 Then
@@ -99,11 +99,11 @@ Partial Public Class SwitchSync
             Dim dt_modRecsSW As DataTable = outOfSyncSetMainInst.Clone
             dt_modRecsSW.TableName = "MODRECS"
             For Each row As DataRow In outOfSyncSetMainInst.Rows
-                Dim portNum As String = row(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port))
+                Dim portNum As String = row(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name))
                 Dim setType As Byte = row(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.SetType_int))
                 Dim dr_Sync As DataRow
                 For Each dr_Sync In PopulatedsetDeviceRecs.Rows
-                    Dim Sync_portNum As String = dr_Sync(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port))
+                    Dim Sync_portNum As String = dr_Sync(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name))
                     Dim Sync_setType As Byte = dr_Sync(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.SetType_int))
                     If portNum = Sync_portNum And setType = Sync_setType Then
                         ' Pairs are added in order, the set-main row first and the populated row
@@ -195,10 +195,10 @@ Partial Public Class SwitchSync
         Dim setName1 As String
         Dim setType1 As Byte
         For Each p_SetMainRecord As DataRow In p_SetMain_Table.Rows
-            setName = p_SetMainRecord(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port))
+            setName = p_SetMainRecord(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name))
             setType = p_SetMainRecord(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.SetType_int))
             For Each p_SetMainToCompare As DataRow In p_SetDevice_Table.Rows
-                setName1 = p_SetMainToCompare(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port))
+                setName1 = p_SetMainToCompare(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name))
                 setType1 = p_SetMainToCompare(setDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.SetType_int))
                 If setName = setName1 And setType = setType1 Then
                     p_SetDevice_list.Rows.Add(p_SetMainRecord.ItemArray)
@@ -226,13 +226,13 @@ Partial Public Class SwitchSync
         Dim result As DataSet
 
 
-        groupWhere = New Search.Group(Unique.Utilities.Search.SearchOperator.sqlAND)
+        groupWhere = New Search.Group(Unique.Utilities.Search.SearchOperator.AND)
         groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", sGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
-        Dim subGroup As New Search.Group(Unique.Utilities.Search.SearchOperator.sqlOR)
-        subGroup.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.InSync.ToString, "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
+        Dim subGroup As New Search.Group(Unique.Utilities.Search.SearchOperator.OR)
+        subGroup.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString, "=", "False", DbType.Boolean, "", SimpleSqlFunctionType.None))
         ' A NULL InSync counts as out of sync, so a hunt group with no sync state shows here and
         ' not in the in-sync list.
-        subGroup.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.InSync.ToString, " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
+        subGroup.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString, " IS ", DBNull.Value, DbType.Boolean, "", SimpleSqlFunctionType.None))
         groupWhere.AddGroupToSearch(subGroup)
         ' OrgName then OrgNum is the default order. DoList_OrderByClause gets the model state and
         ' returns the clause actually used.
@@ -252,10 +252,10 @@ Partial Public Class SwitchSync
         Dim basicDAO As DAOBase
         Dim result As DataSet
 
-        groupWhere = New Search.Group(Unique.Utilities.Search.SearchOperator.sqlAND)
+        groupWhere = New Search.Group(Unique.Utilities.Search.SearchOperator.AND)
         groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID.ToString, "=", sGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
         ' Only an explicit True qualifies; rows with NULL InSync are left to the out-of-sync list.
-        groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.InSync.ToString, "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
+        groupWhere.AddItemToSearch(New Search.Item(SwitchSync_EWSD_KeyFeature.Fields.DataSame.ToString, "=", "True", DbType.Boolean, "", SimpleSqlFunctionType.None))
         additionalWhereClause = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.OrgName.ToString
         additionalWhereClause &= ", " & SwitchSync_EWSD_HuntGroup.Fields.OrgNum.ToString
         basicDAO = New DAOBase(Nothing)

@@ -56,7 +56,7 @@ Partial Public Class SwitchSync
         AttemptDeleteSwitchHuntGroupMemeber_GUID(l_PilotDirHuntGroupGUID, l_SwitchGUID)
 
         'Set Statuscode to processed
-        p_modelState.HashTable("StatusCode") = Table.SwitchRequest.ProcessStatus.PROCESSED
+        p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.Completed
         'Set RequestDetails
         p_modelState.HashTable("RequestDetails") = "Manual"
         'Set SwitchGUID
@@ -97,7 +97,7 @@ Partial Public Class SwitchSync
         Dim l_swHGMDT As DataTable = GetSwitchHuntGroupMember_GUIDCommand(switchHuntGroupMemberGUID)
         Dim l_swHGMObj As New Common.Schema.SwitchHuntGroupMember
 
-        Dim l_DirHuntGroupGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)), Guid)
+        Dim l_DirHuntGroupGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID)), Guid)
         Dim l_DirectoryLineGUID As Guid = CType(l_swHGMDT.Rows(0)(l_swHGMObj.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)), Guid)
         'Note: SwitchHuntGroup.PilotDirHuntGroupMemberGUID = SwitchHuntGroupMember.DirectoryLineGUID (errored coding in db (one guid needed))
         Dim l_SwitchHuntGroupTable As DataTable = GetSwitchHuntGroup_SwitchGUID_DirectoryLineGUID(switchGUID, l_DirectoryLineGUID)
@@ -163,7 +163,7 @@ Partial Public Class SwitchSync
             'redirect to save multiple HuntGroups
             SaveHuntGroupMultipleRecords(p_modelState, dtSwitchSyncDataHuntGroup, l_switchGUID, l_errmsg)
             'Set Statuscode to complete
-            p_modelState.HashTable("StatusCode") = Table.SwitchRequest.ProcessStatus.COMPLETE
+            p_modelState.HashTable("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.Completed
             'Save DataSync Log for update, using success count declared in module level variable
             SaveDataSyncLog(p_modelState, l_switchGUID, m_SuccessCount, l_SyncType)
 
@@ -216,8 +216,8 @@ Partial Public Class SwitchSync
             ' aborts the whole batch before anything is saved.
             l_HuntGroupName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
             l_LocationNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.LocationNumber)), Integer)
-            l_DirNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.MemberDirectoryNumber)), String)
-            l_PortName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.EWSDPortName)), String)
+            l_DirNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
+            l_PortName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Port_Name)), String)
 
             'add HuntGroup
             Dim l_success As Boolean = Do_HuntGroupUpdateRecord_MultiTablesView(l_row, True, multiErrMsg)
@@ -229,23 +229,23 @@ Partial Public Class SwitchSync
                 'lets build import log Detail message
                 importLogDetailMsg = SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString & " = " & l_HuntGroupName
                 importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString & " = " & l_LocationNumber
-                importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.MemberDirectoryNumber.ToString & " = " & l_DirNumber
-                importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.EWSDPortName.ToString & " = " & l_PortName
+                importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Directory_Number.ToString & " = " & l_DirNumber
+                importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Port_Name.ToString & " = " & l_PortName
 
                 drImportLog = dtImportLog.NewRow()
                 drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.GUID)) = Guid.NewGuid
                 drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.SwitchGUID)) = switchGUID
                 drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.SyncType)) = l_SyncType
                 ' Now is local server time.
-                drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.DateAdded)) = Now
-                drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.AddedBy)) = sessionUserName.UserName
-                drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.Details)) = importLogDetailMsg
+                drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.Date_Time)) = Now
+                drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.User_Name)) = sessionUserName.UserName
+                drImportLog.Item(l_ImportLogObj.Fn(SwitchSyncImportLog.Fields.DataImported)) = importLogDetailMsg
 
                 dtImportLog.Rows.Add(drImportLog)
 
                 'set imported to true and empty errormsg for each HuntGroup record 
                 l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Imported)) = True
-                l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.ErrMessage)) = ""
+                l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes)) = ""
             End If
 
         Next
@@ -315,9 +315,9 @@ Partial Public Class SwitchSync
         Dim l_group = New Search.Group(Search.SearchOperator.Or)
 
         'If a field does not exist on the port record and you assign a port to CAIRS then your displaying a record and it is Out of Sync (value 0)
-        l_group.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.PortIsSyncd.ToString, "=", "False", DbType.Boolean))
+        l_group.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString, "=", "False", DbType.Boolean))
         'if a device exists but is not assigned to CAIRS then out of sync.
-        l_group.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.PortIsSyncd.ToString, " IS ", DBNull.Value, DbType.Boolean))
+        l_group.AddItemToSearch(New Search.Item(SwitchSync_EWSD_Port.Fields.DataSame.ToString, " IS ", DBNull.Value, DbType.Boolean))
 
         l_Search.AddGroupToSearch(l_group)
 
@@ -445,7 +445,7 @@ Partial Public Class SwitchSync
         Dim l_Count As Integer = GetOutOfSyncCount(l_SwitchGUID, l_SyncType)
         p_modelState.HashTable.Add("OutofSyncCount", l_Count - 1)
         'Update the status
-        p_modelState.HashTable.Add("StatusCode", Table.SwitchRequest.ProcessStatus.COMPLETE)
+        p_modelState.HashTable.Add("StatusCode", DTO.Table.SwitchRequest.ProcessStatus.Completed)
         ' A new RequestId is generated on every call, so each manual update is logged as its own
         ' request.
         p_modelState.HashTable.Add("RequestId", Guid.NewGuid)
@@ -471,8 +471,8 @@ Partial Public Class SwitchSync
         Dim l_SwitchGUID As Guid = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID)), Guid)
         Dim l_HuntGroupName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
         Dim l_HuntGroupPos As Integer = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.LocationNumber)), Integer)
-        Dim l_Dn As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.MemberDirectoryNumber)), String)
-        Dim l_PortName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.EWSDPortName)), String)
+        Dim l_Dn As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
+        Dim l_PortName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Port_Name)), String)
 
         'to return success
         Dim success As Boolean = False
@@ -573,7 +573,7 @@ Partial Public Class SwitchSync
                 If l_HuntGroupMemberExists = False Then
                     l_SwHGMRow = l_SwHuntGroupMemberDT.NewRow
                     l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
-                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_pilotDirHuntGroupGUID
+                    l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID)) = l_pilotDirHuntGroupGUID
                     ' DirectoryLineGUID holds the set device GUID, the same value written as
                     ' PilotDirHuntGroupMemberGUID on a new header. The pilot lookup in
                     ' AttemptDeleteSwitchHuntGroupMemeber_GUID depends on these two matching.
@@ -587,7 +587,7 @@ Partial Public Class SwitchSync
                 ''if ADD NEW member to CAIRS then HuntGroup table when passed members dirhuntgroupGUID should also be passed
                 l_SwHGMRow = l_SwHuntGroupMemberDT.NewRow
                 l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_pilotDirHuntGroupGUID
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID)) = l_pilotDirHuntGroupGUID
                 l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
                 l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
                 l_SwHuntGroupMemberDT.Rows.Add(l_SwHGMRow)
@@ -622,7 +622,7 @@ Partial Public Class SwitchSync
                 l_SwHuntGroupMemberDT = GetSwitchHuntGroupMember_Blank()
                 l_SwHGMRow = l_SwHuntGroupMemberDT.NewRow
                 l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID)) = Guid.NewGuid
-                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirHuntGroupGUID)) = l_HuntGroupGUID
+                l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID)) = l_HuntGroupGUID
                 l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID)) = l_setDeviceGUID
                 l_SwHGMRow.Item(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)) = l_HuntGroupPos
                 l_SwHuntGroupMemberDT.Rows.Add(l_SwHGMRow)

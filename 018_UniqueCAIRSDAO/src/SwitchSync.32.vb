@@ -33,7 +33,7 @@ Partial Public Class SwitchSync
             HuntGroupNumber = drSyncData(sds.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.HuntGroupNumber))
             ' DN is an Integer, so a DBNull or non-numeric DN fails the conversion and throws,
             ' ending the loop before anything below it is saved.
-            DN = drSyncData(sds.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.DN))
+            DN = drSyncData(sds.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number))
             adviceOfSwitchUpdates = drSyncData(sds.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.AdviceOfSwitchUpdates))
             statusMsg = drSyncData(sds.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Status))
 
@@ -47,17 +47,17 @@ Partial Public Class SwitchSync
                 ' Builds one line from the enum field names, e.g. "HuntGroupNumber = 7, DN =
                 ' 4500, AdviceOfSwitchUpdates = Y, Status = OK".
                 strChangeLog = Schema.SwitchSync_EWSD_HuntGroup.Fields.HuntGroupNumber.ToString & " = " & HuntGroupNumber
-                strChangeLog &= ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.DN.ToString & " = " & CType(DN, String)
+                strChangeLog &= ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number.ToString & " = " & CType(DN, String)
                 strChangeLog &= ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.AdviceOfSwitchUpdates.ToString & " = " & adviceOfSwitchUpdates
                 strChangeLog &= ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Status.ToString & " = " & statusMsg
 
                 drNewRow1 = dtLog.NewRow
                 drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.GUID)) = Guid.NewGuid
                 drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.SwitchGUID)) = switchGUID
-                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.SyncActionType)) = SYNC_ACTION_TYPE
-                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.SyncDateTime)) = Now
-                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.SyncUserGUID)) = user.UserName
-                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.ChangeLog)) = strChangeLog
+                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.SyncType)) = SYNC_ACTION_TYPE
+                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.Date_Time)) = Now
+                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.User_Name)) = user.UserName
+                drNewRow1(schemaObj.Fn(Schema.SwitchSyncImportLog.Fields.DataImported)) = strChangeLog
                 dtLog.Rows.Add(drNewRow1)
 
                 ' Only rows whose update succeeded are flagged. A failed row keeps its
@@ -370,7 +370,7 @@ Partial Public Class SwitchSync
 
         Protected Overrides Function GetFilterFields() As FilterFields
             ' A member is matched by the pair of its group and its set button.
-            Return FilterFields.NewFilter(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString, Schema.CallPickUpGroupMember.Fields.SetButtonGUID.ToString)
+            Return FilterFields.NewFilter({Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString, Schema.CallPickUpGroupMember.Fields.SetButtonGUID.ToString})
         End Function
 
         Protected Overrides Sub BeforeBeginCompare()
@@ -425,7 +425,7 @@ Partial Public Class SwitchSync
                     Dim newGroup As DataRow = table.NewRow()
                     newGroup("GUID") = newGroupGuid
                     newGroup("SwitchGUID") = SyncArgs.SwitchGuid
-                    newGroup(Schema.CallPickUpGroup.Fields.CallPickUpGroup.ToString) = groupName
+                    newGroup(Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString) = groupName
                     table.Rows.Add(newGroup)
                     Dim dataSetToInsert As New DataSet
                     dataSetToInsert.Tables.Add(table)
@@ -553,7 +553,7 @@ Partial Public Class SwitchSync
 
         Protected Overrides Function GetFilterFields() As FilterFields
             ' A mapping is matched by feature index, software load and feature name together.
-            Return FilterFields.NewFilter(Schema.FeatureKeyMapFeatIndex.Fields.FeatIndexGUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.SoftwareLoadGUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.FeatName.ToString)
+            Return FilterFields.NewFilter({Schema.FeatureKeyMapFeatIndex.Fields.GUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.SoftwareLoadGUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.FeatName.ToString})
         End Function
 
         Protected Overrides Sub BeforeBeginCompare()

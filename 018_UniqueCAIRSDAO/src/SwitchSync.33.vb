@@ -148,7 +148,7 @@ Partial Public Class SwitchSync
                     Dim dtSWLA As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.SwitchFeatureSoftwareAssociation, False, False)
                     rowSWLF = dtSWLA.NewRow
                     rowSWLF(Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString()) = maintGuid
-                    rowSWLF(Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchSoftwareLoadGUID.ToString()) = Me.m_switchSoftwareLoad
+                    rowSWLF(Schema.SwitchFeatureSoftwareAssociation.Fields.Software_Load_GUID.ToString()) = Me.m_switchSoftwareLoad
                     dtSWLA.Rows.Add(rowSWLF)
                     Dim dsSWLA As New DataSet
                     dsSWLA.Tables.Add(dtSWLA)

@@ -151,7 +151,7 @@ Partial Public Class SwitchSync
 		''' debug output.
 		''' </summary>
 		Private Function TestLoadNumber(listingGuid As Guid) As Boolean
-			Using listing As New StandardLoadSingle(Of NumberPlanListing.DTOBasic)()
+			Using listing As New StandardLoadSingle(Of DTO.Table.NumberPlanListing.DTOBasic)()
 				Dim theListing = listing.TryLoadDataByGuid(GuidHelper.ObjectToGuid(listingGuid))
 				If theListing IsNot Nothing Then
 					Debug.Print(theListing.DirectoryNumber)

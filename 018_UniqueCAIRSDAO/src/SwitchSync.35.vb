@@ -305,7 +305,7 @@ Partial Public Class SwitchSync
          ElseIf internalName = Unique.CAIRS.Common.Schema.SetMain.Fields.FeatureKeyMap.ToString Then
             value = GetFkmGuid(itemName, switchGuid)
 
-         ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLine.Fields.NUMBERGUID.ToString AndAlso
+         ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID.ToString AndAlso
             RowIsNumber(reportDataRow, dnField) Then
 
             value = m_ConfigSetCommands.CmdSelectNumberGUIDBySwitchNumber.LoadGuid(switchGuid, itemName)
@@ -328,12 +328,12 @@ Partial Public Class SwitchSync
          ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.SWITCHVERIFIEDCORGUID.ToString Then
             value = GetCorGuid(itemName, switchGuid)
 
-         ElseIf internalName = Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.INTGROUPGUID.ToString Then
+         ElseIf internalName = Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID.ToString Then
             ' An empty group name returns Nothing rather than creating a group with no name.
             If itemName <> "" Then
                value = GetIntercomGroupGuid(itemName, switchGuid)
             End If
-         ElseIf internalName = Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CPUGROUPGUID.ToString Then
+         ElseIf internalName = Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString Then
             If itemName <> "" Then
                value = GetCpuGroupGuid(itemName, switchGuid)
             End If
@@ -342,12 +342,12 @@ Partial Public Class SwitchSync
             If itemName <> "" Then
                value = GetAcdMemberGuid(itemName, switchGuid)
             End If
-         ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.PRIMARYSWITCHSPEEDDIALGROUPGUID.ToString Then
+         ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.SwitchSpeedDialGroup1GUID.ToString Then
 
             If itemName <> "" Then
                value = Me.GetSwitchSpeedDialGroupGuid(itemName, switchGuid)
             End If
-         ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.SECONDARYSWITCHSPEEDDIALGROUPGUID.ToString Then
+         ElseIf internalName = Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.SwitchSpeedDialGroup2GUID.ToString Then
 
             If itemName <> "" Then
                value = Me.GetSwitchSpeedDialGroupGuid(itemName, switchGuid)
@@ -375,7 +375,7 @@ Partial Public Class SwitchSync
       Private Function GetBuildingGuid(ByVal BuildingName As String, ByVal siteGuid As Guid) As Guid
          Dim command As New DAOHelper.DAOCommandBuilder(BaseDaoHelper)
          command.AddRawSQLText("SELECT GUID FROM " & "Building" & " WHERE ")
-         command.AddSQLExpression(Unique.CAIRS.Common.Schema.Building.Fields.BuildingId.ToString, "=", BuildingName, DbType.String)
+         command.AddSQLExpression(Unique.CAIRS.Common.Schema.Building.Fields.Building_Name.ToString, "=", BuildingName, DbType.String)
 
          Dim result As Object = BaseDaoHelper.DB.ExecuteScalar(command.BuildDbCommand(True))
          If result Is DBNull.Value OrElse result Is Nothing Then
@@ -446,7 +446,7 @@ Partial Public Class SwitchSync
       ''' Lookup only; a missing feature key map yields Guid.Empty and no row is created.
       ''' </summary>
       Private Function GetFkmGuid(ByVal fkm As String, ByVal switchGuid As Guid) As Guid
-         Dim value As Guid = GetGuidValueBySwitch(fkm, switchGuid, "FeatureKeyMap", Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.FeatureMapName.ToString)
+         Dim value As Guid = GetGuidValueBySwitch(fkm, switchGuid, "FeatureKeyMap", Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.Feature_Key_Map.ToString)
          Return value
       End Function
 

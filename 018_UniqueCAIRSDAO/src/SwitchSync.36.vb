@@ -134,7 +134,7 @@ Partial Public Class SwitchSync
 
             'insert new results
             dao = New DAOHelper.DAOCommandBuilder(Me.BaseDaoHelper)
-            If Me.BaseDaoHelper.GetDBType = DBField.EnumDBType.SQL Then
+            If Me.BaseDaoHelper.GetDBType = DBField.EnumDBType.SQLServer Then
                 Dim conn As SqlClient.SqlConnection = CType(Me.BaseDaoHelper.DB.CreateConnection, SqlClient.SqlConnection)
                 ' SqlBulkCopy given a SqlConnection needs that connection open before
                 ' WriteToServer.
@@ -146,7 +146,7 @@ Partial Public Class SwitchSync
                     ' Mappings come from the schema, so every schema field must exist as a column
                     ' in data. Columns added at run time that are not schema fields are not
                     ' written.
-                    For Each field As DBField In schemaObj.DBFields
+                    For Each field As DBField In DirectCast(schemaObj, Utilities.IClsDataDefinition).DataFields
                         sqlBC.ColumnMappings.Add(field.PermName, field.PermName)
                     Next
                     ' The timeout is in seconds (3600 is one hour). Rows go to the server in
@@ -188,8 +188,8 @@ Partial Public Class SwitchSync
             ByVal switchDataView As DataView, _
             ByVal colsToIgnoreOnCompare As StringCollection, _
             ByVal syncData As SyncComparisonData)
-            UpdateServiceLog("Begin Switch to Cairs Data comparison", DTO.Table.ServiceManagerLogging.NotificationLevel.Notifications)
-            UpdateServiceLog("Records In Cairs: " & switchDataView.Count, DTO.Table.ServiceManagerLogging.NotificationLevel.Notifications)
+            UpdateServiceLog("Begin Switch to Cairs Data comparison", DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
+            UpdateServiceLog("Records In Cairs: " & switchDataView.Count, DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
 
             Dim xxPortGUID As Guid = GetXXPortGuid(cairsDataView, switchDataView, syncData)
 
@@ -240,8 +240,8 @@ Partial Public Class SwitchSync
                 If CompareRows(matchRow, switchRow, colsToIgnoreOnCompare, syncData.InternalColumnsToCompare) Then
                     MatchFoundInThisRecord = True
                     ' add values from the matching row to the switchgridview row to put them on display
-                    switchRow.Item(SwitchSyncCommonFields.ComparisonResult.ToString) = 0
-                    switchRow.Item(SwitchSyncCommonFields.ComparisonState.ToString) = 2
+                    switchRow.Item(SwitchSyncCommonFields.Record_State.ToString) = 0
+                    switchRow.Item(SwitchSyncCommonFields.Processing_State.ToString) = 2
                     Dim sourceCols As DataColumnCollection = matchRows(matchRowIndex).Row.Table.Columns
                     For columnIndex As Integer = 0 To sourceCols.Count - 1
                         Dim targetColName As String = sourceCols(columnIndex).ColumnName
@@ -297,7 +297,7 @@ Partial Public Class SwitchSync
 
                         If Not MatchFoundInThisRecord Then
                             ' the keys match but the data differs, so mark it as a difference
-                            reportResultRow.Item(SwitchSyncCommonFields.ComparisonResult.ToString) = 1
+                            reportResultRow.Item(SwitchSyncCommonFields.Record_State.ToString) = 1
 
                             Dim totalMatches As Integer = matchRows.Count
                             ' With more than one key match the row stays marked 1, but nothing
@@ -312,7 +312,7 @@ Partial Public Class SwitchSync
                         End If
                     Else
                         ' trap this result that we could not find a match for
-                        reportResultRow.Item(SwitchSyncCommonFields.ComparisonResult.ToString) = 2
+                        reportResultRow.Item(SwitchSyncCommonFields.Record_State.ToString) = 2
                     End If
 
                 Next
@@ -441,7 +441,7 @@ Partial Public Class SwitchSync
             'make and assign a guid to the compare table guid column
             compareRow.Item("GUID") = Guid.NewGuid
 
-            compareRow.Item(SwitchSyncCommonFields.ComparisonResult.ToString) = 3
+            compareRow.Item(SwitchSyncCommonFields.Record_State.ToString) = 3
 
             switchCompareDataView.Table.Rows.Add(compareRow)
             SyncArgs.Performance.StopTimer("Comparison - Check cairs.net records - Add not in switch")
@@ -496,7 +496,7 @@ Partial Public Class SwitchSync
             ' is used.
             xxPortDA.AddRawSQLText("SELECT " & pd.Fn(Common.Schema.PortDetail.Fields.GUID, True))
             xxPortDA.AddRawSQLText(" FROM " & pd.TableName & " INNER JOIN ")
-            xxPortDA.AddRawSQLText(pg.TableName & " ON " & pd.Fn(Common.Schema.PortDetail.Fields.PortGroup, True))
+            xxPortDA.AddRawSQLText(pg.TableName & " ON " & pd.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, True))
             xxPortDA.AddRawSQLText(" = " & pg.Fn(Common.Schema.PortGroup.Fields.GUID, True) & " INNER JOIN ")
             xxPortDA.AddRawSQLText(sw.TableName & " ON " & pg.Fn(Common.Schema.PortGroup.Fields.AssociatedSwitchGuid, True))
             xxPortDA.AddRawSQLText(" = " & sw.Fn(Common.Schema.Switch.Fields.GUID, True))
@@ -545,7 +545,7 @@ Partial Public Class SwitchSync
             InitReportResultsTable()
             ' Every row then carries the project GUID that InsertComparedDataTable deletes by.
             ReportResults.Columns(SwitchSyncCommonFields.SyncProjectGuid.ToString).DefaultValue = SyncArgs.SyncProjectGuid
-            ReportResults.Columns(SwitchSyncCommonFields.ComparisonState.ToString).DefaultValue = 0
+            ReportResults.Columns(SwitchSyncCommonFields.Processing_State.ToString).DefaultValue = 0
 
             'all res fields in report results need to allow nulls for full compare purposes
             For intCol As Integer = 0 To ReportResults.Columns.Count - 1
@@ -565,7 +565,7 @@ Partial Public Class SwitchSync
                 ' Set before the first UpdateServiceLog call, which would otherwise log nothing.
                 m_ServiceLogHelper = syncData.ProcessHelper
                 UpdateServiceLog("Building Data From SwitchReport: " & syncData.ReportData.Rows.Count & " Records",
-                                 DTO.Table.ServiceManagerLogging.NotificationLevel.Notifications)
+                                 DTO.Table.ServiceManagerLogging.NotificationLevel.Standard)
                 'populate the reportresults table with the results pulled from the switch 
                 Dim total As Integer = syncData.ReportData.Rows.Count
 

@@ -36,7 +36,7 @@ Partial Public Class SwitchSync
 		''' the base class unchanged.
 		''' </summary>
 		Protected Overrides Sub InsertValueIntoRow(ByVal reportRow As DataRow, ReportResultsRow As DataRow, ByVal syncData As SyncComparisonData, ByVal internalName As String, ByVal externalName As String, ByVal association As DataRow, ByVal prefetchData As Object)
-			If internalName = SyncSchema.PortDetail.Fields.PortGroup.ToString Then
+			If internalName = SyncSchema.PortDetail.Fields.PortGroupGUID.ToString Then
 				'Get or insert port group
 				If Not syncData.InternalColumnsToCompare.Contains(internalName) Then syncData.InternalColumnsToCompare.Add(internalName)
 				Dim portGroup As String = ""
@@ -185,7 +185,7 @@ Partial Public Class SwitchSync
 		''' </summary>
 		Protected Overrides Function GetFilterFields() As FilterFields
 			Return FilterFields.NewFilter(New String() {SyncSchema.SwitchHuntGroupMemberHiPath.Fields.HuntGroupMemberPosition.ToString, _
-												  SyncSchema.SwitchHuntGroupMemberHiPath.Fields.HuntGroupGUID.ToString})
+												  SyncSchema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupGUID.ToString})
 		End Function
 
 		''' <summary>
@@ -215,7 +215,7 @@ Partial Public Class SwitchSync
 		End Sub
 
 		Protected Overrides Sub InsertValueIntoRow(ByVal reportRow As System.Data.DataRow, ByVal ReportResultsRow As System.Data.DataRow, ByVal syncData As SyncComparisonData, ByVal internalName As String, ByVal externalName As String, ByVal association As System.Data.DataRow, ByVal prefetchData As Object)
-			If internalName = SyncSchema.SwitchHuntGroupMemberHiPath.Fields.HuntGroupGUID.ToString Then
+			If internalName = SyncSchema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupGUID.ToString Then
 				If Not syncData.InternalColumnsToCompare.Contains(internalName) Then syncData.InternalColumnsToCompare.Add(internalName)
 				Dim evalValue As String
 				Dim groupGuid As Guid

@@ -43,7 +43,7 @@ Partial Public Class SwitchSync
                     If switchIdValue = SwitchGUID And syncTypeValue = SyncType Then
                         'found row find nextruntime and save.
                         Dim nextrun As DateTime = Me.CalculateNextRunTime(r, False)
-                        r(ssync.Fn(SwitchSyncSchedule.Fields.Next_Runtime, False)) = nextrun
+                        r(ssync.Fn(SwitchSyncSchedule.Fields.NextDateTime, False)) = nextrun
                         ' Saved once per matching row, passing that row's id together with the
                         ' full table.
                         Me.SaveScheduleChanges(dtb, idValue)
@@ -116,11 +116,11 @@ Partial Public Class SwitchSync
         r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchGUID, False)) = m_SwitchGUID
         r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SwitchType, False)) = switchType
         r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.SyncType, False)) = m_SyncType
-        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Cairs_Request_ID, False)) = m_RequestID
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.RequestID, False)) = m_RequestID
         ' Only the pairing of switch type 1 with sync type 102 gets "X". Every other
         ' combination leaves the column unset.
         If switchType = 1 And m_SyncType = 102 Then
-            r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Additional_Parameter, False)) = "X"
+            r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Sync_Parameters, False)) = "X"
         End If
         dt.Rows.Add(r)
 
@@ -139,7 +139,7 @@ Partial Public Class SwitchSync
 
         Dim dt As DataTable = GetSwitchSyncLog_EWSD_RequestGUID(requestID)
         Dim r As DataRow = dt.Rows(0)
-        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Additional_Parameter, False)) = searchText
+        r(schema.Fn(Common.Schema.SwitchSyncLog_EWSD.Fields.Sync_Parameters, False)) = searchText
         UpdateSwitchSyncLog_EWSDTable(dt)
     End Sub
 
@@ -348,7 +348,7 @@ Partial Public Class SwitchSync
         If dsSwitchAndCAIRSData.Tables(setDeviceSchema.TableName).Rows.Count > 0 Then
             Dim portName As String = CStr(dsSwitchAndCAIRSData.Tables(setDeviceSchema.TableName).Rows(0)(setDeviceSchema.Fn(SwitchSync_EWSD_SetDevice.Fields.Port_Name, False)))
             Dim number_Start As Byte = CByte(dsSwitchAndCAIRSData.Tables(setDeviceSchema.TableName).Rows(0)(setDeviceSchema.Fn(SwitchSync_EWSD_SetDevice.Fields.Number_Of_Side, False)))
-            Dim typeGUID As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(dsSwitchAndCAIRSData.Tables(setDeviceSchema.TableName).Rows(0)(setDeviceSchema.Fn(SwitchSync_EWSD_SetDevice.Fields.Type_GUID, False)))
+            Dim typeGUID As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(dsSwitchAndCAIRSData.Tables(setDeviceSchema.TableName).Rows(0)(setDeviceSchema.Fn(SwitchSync_EWSD_SetDevice.Fields.SetTypeGUID, False)))
             Dim switch_Switch_Type As Unique.DTO.Table.Switch.SwitchType
 
             'get switch type
@@ -360,7 +360,7 @@ Partial Public Class SwitchSync
             End If
 
             'Get Port_GUID
-            Dim portCardType As PortDetail.CardType
+            Dim portCardType As Common.Schema.PortDetail.CardType
             Dim isExist As Boolean
             Dim portGuid As Guid
             ' An empty port name skips the port lookup, leaving portCardType and portGuid at

@@ -43,7 +43,7 @@ Partial Public Class SwitchSync
       dtDefinitelyPort = GetDirectoryNumberAssigned_NumberPlanListingGUID(itemGUID)
     Else
       Dim dtRelatedSetMain As DataTable = GetSetMain_PortGUID(itemGUID)
-      Dim smTmp As Common.Schema.SetMain = New SetMain
+      Dim smTmp As Common.Schema.SetMain = New Common.Schema.SetMain
       Dim setguid As Guid = System.Guid.Empty
       ' Only the first set on the port is used. When the port has none, setguid stays Guid.Empty
       ' and is still passed to the lookup.
@@ -232,40 +232,40 @@ Partial Public Class SwitchSync
       End If
       Dim dtrNew As DataRow, snsdlTmp As New Schema.View.SwitchSyncNSetDeviceList
       dtrNew = dtSwitchSyncNSetDeviceList.NewRow
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.DirectoryLineGUID)) = directorylineguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.NumberPlanListingGUID)) = numberplanlistingguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.PortGUID)) = portguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.SwitchGUID)) = switchguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.PortString)) = PortCard
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.DirectoryNumber)) = dnTmp
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.SetMainGUID)) = setmainguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.LineGroupGUID)) = linegroupguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.PagingGroupGUID)) = paginggroupguid
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.PortNumber)) = PortNumber
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.SetKey)) = SetKey
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.Location)) = ""
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.SwitchFeatureString)) = LastSwitchFeature
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DirectoryLineGUID)) = directorylineguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.NumberPlanListingGUID)) = numberplanlistingguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortGUID)) = portguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SwitchGUID)) = switchguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortString)) = PortCard
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number)) = dnTmp
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SetMainGUID)) = setmainguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.LineGroupGUID)) = linegroupguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PagingGroupGUID)) = paginggroupguid
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortNumber)) = PortNumber
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SetKey)) = SetKey
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.Location)) = ""
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SwitchFeatureString)) = LastSwitchFeature
       ' The intercom column is always left empty; intercom details go into InterComgroupString
       ' instead.
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.IntercomGroup)) = ""
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.PortType)) = PortType
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.IntercomGroup)) = ""
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.PortType)) = PortType
 
       '---------------------------
       'AlertGroup
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.AlertGroupGUID)) = AlertGroupGUID
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.AlertGroupGUID)) = AlertGroupGUID
       'SelectedAlertGroup
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.SelectedAlertGroupGUID)) = SelectedAlertGroupGUID
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.SelectedAlertGroupGUID)) = SelectedAlertGroupGUID
       'AnnouncementMessage
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.AnnouncementMessageGUID)) = AnnouncementMessageGUID
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.AnnouncementMessageGUID)) = AnnouncementMessageGUID
       'ScheduleProfile
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.ScheduleProfileGUID)) = ScheduleProfileGUID
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.ACDGroup)) = ACD
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.CallPickUpGroup)) = CallPickUpGroup
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.InterComgroupString)) = InterComgroupString
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ScheduleProfileGUID)) = ScheduleProfileGUID
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.ACDGroup)) = ACD
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.CallPickUpGroup)) = CallPickUpGroup
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.InterComgroupString)) = InterComgroupString
       'RoutingDestination
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.RoutingDestination)) = RoutingDestination
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.DisplayPosition)) = DisplayPosition
-      dtrNew.Item(snsdlTmp.Fn(snsdlTmp.DisplayName)) = DisplayName
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.RoutingDestination)) = RoutingDestination
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DisplayPosition)) = DisplayPosition
+      dtrNew.Item(snsdlTmp.Fn(Schema.View.SwitchSyncNSetDeviceList.Fields.DisplayName)) = DisplayName
       '---------------------------
 
       dtSwitchSyncNSetDeviceList.Rows.Add(dtrNew)
@@ -290,7 +290,7 @@ Partial Public Class SwitchSync
     Dim dsEWSDPort As DataSet = dTmp.BuildDisplayDataByUserPrivileges("SwitchSync.List.EWSDPORTSYNC", Me.m_UserPrivs, sgNew)
     ' Only the first sync row's PortString is used as the card name.
     If dsEWSDPort.Tables(sset.TableName).Rows.Count > 0 Then
-      portCard = dsEWSDPort.Tables(sset.TableName).Rows(0).Item(sset.Fn(Schema.SwitchSync_EWSD_Port.Fields.PortString))
+      portCard = dsEWSDPort.Tables(sset.TableName).Rows(0).Item(sset.Fn(Schema.SwitchSync_EWSD_Port.Fields.Port_Name))
 
       ' Get port guid associated with portCard and switch
       Dim sgPort As New Search.Group
@@ -343,7 +343,7 @@ Partial Public Class SwitchSync
       ' The feature name, type and button come from the first sync row only.
       featureName = dsEWSDKeyFeature.Tables(sset.TableName).Rows(0).Item(sset.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchFeatureDTID))
       featureType = dsEWSDKeyFeature.Tables(sset.TableName).Rows(0).Item(sset.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.SwitchFeatureTypeID))
-      featureButton = dsEWSDKeyFeature.Tables(sset.TableName).Rows(0).Item(sset.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.Button))
+      featureButton = dsEWSDKeyFeature.Tables(sset.TableName).Rows(0).Item(sset.Fn(Schema.SwitchSync_EWSD_KeyFeature.Fields.ButtonNumber))
 
       ' The key feature is matched on name, type, button prefix and this switch.
       Dim sgKeyFeature As New Search.Group

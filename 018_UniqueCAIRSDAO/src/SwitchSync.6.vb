@@ -215,12 +215,12 @@ Partial Public Class SwitchSync
             ElseIf dtSetTypeTemplate.Rows.Count > 0 Then
                 For Each nDR As DataRow In dtSetTypeTemplate.Rows
                     Dim setTypeName As String = CStr(nDR(schSetTypeTemplate.Fn(Schema.View.SetTypesInSetTemplate.Fields.SiteLabel)))
-                    If setCategory = Enums.CardList_Category.Analog Then
+                    If setCategory = Schema.SetType.CategoryType.Analog Then
                         If setTypeName = "Analog" Then
                             SetTypeGuid = CType(nDR(schSetTypeTemplate.Fn(Schema.View.SetTypesInSetTemplate.Fields.SetTypeGUID)), Guid)
                             Exit For
                         End If
-                    ElseIf setCategory = Enums.CardList_Category.Digital Then
+                    ElseIf setCategory = Schema.SetType.CategoryType.Digital Then
                         If setTypeName = "Optiset" Then
                             SetTypeGuid = CType(nDR(schSetTypeTemplate.Fn(Schema.View.SetTypesInSetTemplate.Fields.SetTypeGUID)), Guid)
                             Exit For
@@ -371,13 +371,13 @@ Partial Public Class SwitchSync
 
         ' npNum keeps its default Guid.Empty when neither lookup returns a row.
         If npNum = Guid.Empty Then
-            IsAssigned = Schema.DataSync.IsNumAssigned.Number_Available_Directory_Available
+            IsAssigned = Schema.DataSync.IsNumAssigned.NotInNumberPlan
         Else
             Dim Directory As DataTable = GetDirectoryLine_NumberPlanListingGUID(npNum)
             If Directory.Rows.Count = 0 Then
-                IsAssigned = Schema.DataSync.IsNumAssigned.Number_Assigned_Directory_Available
+                IsAssigned = Schema.DataSync.IsNumAssigned.NotAssigned
             Else
-                IsAssigned = Schema.DataSync.IsNumAssigned.Number_and_Directory_Are_Available
+                IsAssigned = Schema.DataSync.IsNumAssigned.Assigned
             End If
         End If
 
@@ -416,15 +416,15 @@ Partial Public Class SwitchSync
         Dim reportName As String = ""
         ' Each sync type maps to one report name. An unknown switch type or sync type throws
         ' before any report data is read.
-        If switchType = Enums.SwitchType.EWSD Then
-            If syncType = Enums.SwitchSyncType.SwitchDump Then
-                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.SwitchSync_EWSD_FULLSWITCHDUMP.ToString
+        If switchType = DTO.Table.Switch.SwitchType.EWSD Then
+            If syncType = Schema.DataSync.EWSDSyncType.Set_Device_Sync Then
+                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Full_Switch_Dump.ToString
             ElseIf syncType = Enums.SwitchSyncType.REMOTEDN Then
-                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.SwitchSync_EWSD_REMOTEDN.ToString
-            ElseIf syncType = Enums.SwitchSyncType.FEATUREKEY Then
-                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.SwitchSync_EWSD_FEATUREKEY.ToString
-            ElseIf syncType = Enums.SwitchSyncType.HUNTGROUP Then
-                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.SwitchSync_EWSD_HUNTGROUP.ToString
+                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Parsed_RemoteDN.ToString
+            ElseIf syncType = Schema.DataSync.EWSDSyncType.FKM_Sync Then
+                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Feature_Key_Map.ToString
+            ElseIf syncType = Schema.DataSync.EWSDSyncType.Hunt_Group_Sync Then
+                reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_MultiLine_Hunt_Group.ToString
             ElseIf syncType = Enums.SwitchSyncType.HUNTGROUPPILOT Then
             Else
                 Throw New UniqueException("Sync Type not implemented.")
@@ -445,7 +445,7 @@ Partial Public Class SwitchSync
 
         ' A full dump replaces this switch's stored remote DN and set device rows. The old
         ' rows are deleted first, then the new ones are inserted.
-        If reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.SwitchSync_EWSD_FULLSWITCHDUMP.ToString Then
+        If reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Full_Switch_Dump.ToString Then
             'Delete previous remote DNs for this switch from the table
             DeleteSwitchReportsEWSDRemoteDN_SwitchGUID(switchGUID)
 
@@ -498,7 +498,7 @@ Partial Public Class SwitchSync
                 Return switchDumpTable
             End Using
 
-        ElseIf reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.SwitchSync_EWSD_FEATUREKEY.ToString Then
+        ElseIf reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Feature_Key_Map.ToString Then
             ' The feature key report returns its named map table. Every other report returns
             ' its first table.
             Return ds.Tables("EWSDFeatureKeyMap")

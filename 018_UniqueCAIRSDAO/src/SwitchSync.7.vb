@@ -36,14 +36,14 @@ Partial Public Class SwitchSync
             ' statusCode. -1 also updates requestDetails. Any other value also stores the count. A
             ' new row stores all three, sentinels included.
             If outOfSyncCount = -2 Then
-                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.statusCode)) = statusCode
+                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus)) = statusCode
             ElseIf outOfSyncCount = -1 Then
-                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.statusCode)) = statusCode
-                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.requestDetails)) = requestDetails
+                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus)) = statusCode
+                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncDetails)) = requestDetails
             Else
-                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.statusCode)) = statusCode
-                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.requestDetails)) = requestDetails
-                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.numOfOutofSync)) = outOfSyncCount
+                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus)) = statusCode
+                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncDetails)) = requestDetails
+                drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RecordsOutofSync)) = outOfSyncCount
             End If
         Else
             Dim syncType As Byte = CByte(p_modelState.HashTable("SyncType"))
@@ -61,10 +61,10 @@ Partial Public Class SwitchSync
             drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.switchGUID)) = switchGUID
             drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.switchType)) = switchType
             drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.syncType)) = syncType
-            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.requestGUID)) = m_RequestID
-            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.statusCode)) = statusCode
-            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.requestDetails)) = requestDetails
-            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.numOfOutofSync)) = outOfSyncCount
+            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RequestID)) = m_RequestID
+            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus)) = statusCode
+            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncDetails)) = requestDetails
+            drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RecordsOutofSync)) = outOfSyncCount
             dtSwitchSyncLog_EWSD.Rows.Add(drSwitchSyncLog_EWSD)
         End If
         UpdateSwitchSyncLog_EWSDTable(dtSwitchSyncLog_EWSD)
@@ -80,7 +80,7 @@ Partial Public Class SwitchSync
         dtCount = GetCountSwitchSyncLog_EWSD(switchGUID, syncType)
         If dtCount.Rows.Count > 0 Then
             Dim dr As DataRow = dtCount.Rows(0)
-            Dim count As Integer = CInt(dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.numOfOutofSync)))
+            Dim count As Integer = CInt(dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RecordsOutofSync)))
             Return count
         Else
             Return 0
@@ -124,7 +124,7 @@ Partial Public Class SwitchSync
         listControlGroup.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchSyncLog_EWSD.Fields.syncType.ToString(), ">", 99, DbType.Byte))
 
         'sort by log date descending
-        Dim sOrderBySwitchSyncLog As String = " ORDER BY " & Schema.SwitchSyncLog_EWSD.Fields.logDate.ToString & " DESC"
+        Dim sOrderBySwitchSyncLog As String = " ORDER BY " & Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString & " DESC"
 
         Dim dbHelper As New DAOBase(Nothing)
         ' The default descending logDate order is passed to DoList_OrderByClause, and its result
@@ -134,7 +134,7 @@ Partial Public Class SwitchSync
         'retrieve dataset
         Dim dsSwitchSyncLog As DataSet = displayHelper.BuildDisplayDataByUserPrivileges("SwitchSync.List.SWITCHSYNCLOGFULL", m_UserPrivs, listControlGroup, sOrderBySwitchSyncLog, , , p_modelState)
 
-        Display.Properties.ColumnDataFormat(dsSwitchSyncLog.Tables(0).Columns(Schema.SwitchSyncLog_EWSD.Fields.logDate.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateYMDHMS
+        Display.Properties.ColumnDataFormat(dsSwitchSyncLog.Tables(0).Columns(Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateYMDHMS
         p_modelState.HashTable("DataSet") = dsSwitchSyncLog
     End Sub
     Friend Sub Do_DeleteSwitchSyncLog_EWSD(ByVal modState As Utilities.ModelState, ByVal userPrivileges As Common.Privileges)
@@ -153,14 +153,14 @@ Partial Public Class SwitchSync
         Dim syncType As Byte = CByte(drSwitchSyncLog_EWSD((schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.syncType))))
 
         Dim schStatus As Integer
-        If drSwitchSyncLog_EWSD((schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.statusCode))) Is System.DBNull.Value Then
+        If drSwitchSyncLog_EWSD((schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus))) Is System.DBNull.Value Then
             ' A null status becomes 2. It does not match 1, 5 or 7, so the row is deleted without
             ' the scan.
             schStatus = 2
         Else
-            schStatus = CInt(drSwitchSyncLog_EWSD((schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.statusCode))))
+            schStatus = CInt(drSwitchSyncLog_EWSD((schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus))))
         End If
-        Dim requestGUID As Guid = DirectCast(drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.requestGUID)), Guid)
+        Dim requestGUID As Guid = DirectCast(drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RequestID)), Guid)
         Dim retValue As Byte
 
         ' ReturnValue 1 means the request and log row were deleted. 2 means the row was kept. 0
@@ -175,7 +175,7 @@ Partial Public Class SwitchSync
                 ' read before this loop. Only the first row with a non-null count, in the order
                 ' the query returns, decides the result.
                 For Each drSwitchSyncLog_EWSD In dtSwitchSyncLog_EWSD.Rows
-                    If Not drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.numOfOutofSync)) Is System.DBNull.Value Then
+                    If Not drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RecordsOutofSync)) Is System.DBNull.Value Then
 
                         Dim currentSwitchSyncLogGUID As Guid = DirectCast(drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.GUID)), Guid)
                         If switchSyncLogGUID = currentSwitchSyncLogGUID Then
@@ -219,7 +219,7 @@ Partial Public Class SwitchSync
         listControlGroup.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchSyncImportLog.Fields.switchGUID.ToString(), "=", switchGUID, DbType.Guid))
 
         'sort by import date descending
-        Dim sOrderBySwitchSyncLog As String = " ORDER BY " & Schema.SwitchSyncImportLog.Fields.importDate.ToString & " DESC"
+        Dim sOrderBySwitchSyncLog As String = " ORDER BY " & Schema.SwitchSyncImportLog.Fields.Date_Time.ToString & " DESC"
 
         Dim dbHelper As New DAOBase(Nothing)
         sOrderBySwitchSyncLog = dbHelper.DoList_OrderByClause(p_modelState, sOrderBySwitchSyncLog)
@@ -273,7 +273,7 @@ Partial Public Class SwitchSync
             For Each dr In dtDeleteDateLog.Rows
                 setCodeGUID = DirectCast(dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.switchGUID)), Guid)
                 syncType = CByte(dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.syncType)))
-                syncDate = CDate(dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.logDate)))
+                syncDate = CDate(dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.Date_Time)))
 
                 ' Rows must come grouped by switch and sync type, newest first. The first row of
                 ' each group becomes its head and is never marked. A later row in the same group
@@ -282,7 +282,7 @@ Partial Public Class SwitchSync
                 ' unsorted result breaks the grouping.
                 If dt_pSwitchGUID = setCodeGUID And pSyncType = syncType And pDate > syncDate Then
                     If deleteDate > syncDate Then
-                        dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.numOfOutofSync)) = -1
+                        dr(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.RecordsOutofSync)) = -1
                     End If
                 Else
                     dt_pSwitchGUID = setCodeGUID
@@ -336,7 +336,7 @@ Partial Public Class SwitchSync
         Dim dsSwitchSync As DataSet = dhSwitchSync.BuildDisplayDataByUserPrivileges("SwitchSync.SELECTSCHEDULE", m_UserPrivs, groupSwitchSync, orderByStatement, , , p_modelState)
         ds = dsSwitchSync
         'format nextRunTime column
-        Display.Properties.ColumnDataFormat(dsSwitchSync.Tables(0).Columns(Schema.SwitchSyncSchedule.Fields.nextRunTime.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateYMDHMS
+        Display.Properties.ColumnDataFormat(dsSwitchSync.Tables(0).Columns(Schema.SwitchSyncSchedule.Fields.NextDateTime.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateYMDHMS
 
         Dim existingSchedule As Boolean = True
         ' Clear removes every input key and the SwitchType just added. Callers get only
@@ -366,22 +366,22 @@ Partial Public Class SwitchSync
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.switchGUID)) = m_SwitchGUID
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.switchType)) = switchType
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.syncType)) = syncType
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.startTime)) = Now()
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.nextRunTime)) = System.DBNull.Value
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.StartDateTime)) = Now()
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.NextDateTime)) = System.DBNull.Value
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.recurrenceInterval)) = Common.Schema.DataSync.RecurrenceInterval.Undefined
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.dailyInterval)) = Common.Schema.DataSync.DailyInterval.Undefined
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.dailyEveryNDays)) = 1
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay0)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay1)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay2)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay3)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay4)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay5)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.weeklyDay6)) = False
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.monthlyInterval)) = Common.Schema.DataSync.MonthInterval.Undefined
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.monthDay)) = dayOfMonth
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount)) = 1
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Sunday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Monday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Tuesday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Wednesday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Thursday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Friday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Saturday)) = False
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthInterval)) = Common.Schema.DataSync.MonthInterval.Undefined
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthDayNumber)) = dayOfMonth
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.monthInterval)) = monthWeekCount
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.monthDayOfWeek)) = defaultTime
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthTheWeekDayType)) = defaultTime
         Return drSwitchSyncSchedule
     End Function
 
@@ -425,7 +425,7 @@ Partial Public Class SwitchSync
         ' nextRunTime is written into the row before SaveScheduleChanges, so the saved table
         ' carries the newly calculated time.
         Dim datStartTime As Date = CalculateNextRunTime(drSwitchSyncSchedule, True)
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.nextRunTime)) = datStartTime
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.NextDateTime)) = datStartTime
 
         SaveScheduleChanges(dtSwitchSyncSchedule, iSyncGUID)
 
@@ -446,7 +446,7 @@ Partial Public Class SwitchSync
         Dim drSwitchSyncSchedule As DataRow = dtSwitchSyncSchedule.Rows(nScheduleRow)
 
         ' Removing a schedule keeps the row and only clears nextRunTime to DBNull before saving.
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.nextRunTime)) = System.DBNull.Value
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.NextDateTime)) = System.DBNull.Value
 
         SaveScheduleChanges(dtSwitchSyncSchedule, iSyncGUID)
 

@@ -270,9 +270,9 @@ Partial Public Class SwitchSync
 
             DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.GUID, False)) = newGUID
             DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.SwitchGUID, False)) = switchGUID
-            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.Name, False)) = LCCName
-            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.CosGUID, False)) = cosGUID
-            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.CorGUID, False)) = corGUID
+            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.Line_Class_Code, False)) = LCCName
+            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID, False)) = cosGUID
+            DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.ClassOfRestrictionGUID, False)) = corGUID
             DR(SwitchLineClassCode.Fn(CAIRS.Common.Schema.SwitchLineClassCode.Fields.Set_Name, False)) = setName
 
             ' Adding the row marks it Added, which makes the later Update issue an INSERT. A

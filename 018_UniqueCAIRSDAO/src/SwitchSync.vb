@@ -154,7 +154,7 @@ Partial Public Class SwitchSync
             If dtPorts_Sync_CairsData.Rows.Count > 0 Then
                 For Each drPorts_Sync_CairsData In dtPorts_Sync_CairsData.Rows
                     Dim pDetailsName As String
-                    pDetailsName = drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Name))
+                    pDetailsName = drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Port_Name))
                     portCardType = CByte(drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Card_Type)))
                     startOp = drPorts_Sync_CairsData(pd_Sync.Fn(Common.Schema.PortDetail.Fields.Start_Option))
 
@@ -179,9 +179,9 @@ Partial Public Class SwitchSync
                             ' NULL InSync marks a stored port that the device dump does not
                             ' list. The out-of-sync list picks these up through its IS NULL
                             ' test.
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.InSync)) = System.DBNull.Value
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName)) = pDetailsName
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewCardType)) = portCardType
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.DataSame)) = System.DBNull.Value
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Port_Name)) = pDetailsName
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Card_Type)) = portCardType
                             drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart)) = startOp
                             dtSwitchSync_Port_Blank.Rows.Add(drSwitchSync_Port_SendToDB)
                             ''Add the count of records pushed to the Queue. Track the count of records pushed and return 
@@ -194,9 +194,9 @@ Partial Public Class SwitchSync
                         drSwitchSync_Port_SendToDB = dtSwitchSync_Port_Blank.NewRow
                         drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.GUID)) = rowGuid
                         drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.SwitchGUID)) = m_SwitchGUID
-                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.InSync)) = System.DBNull.Value
-                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName)) = pDetailsName
-                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewCardType)) = portCardType
+                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.DataSame)) = System.DBNull.Value
+                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Port_Name)) = pDetailsName
+                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Card_Type)) = portCardType
                         drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart)) = startOp
                         dtSwitchSync_Port_Blank.Rows.Add(drSwitchSync_Port_SendToDB)
                         ''Add the count of records pushed to the Queue. Track the count of records pushed and return 
@@ -223,7 +223,7 @@ Partial Public Class SwitchSync
                     If dtPorts_Sync_CairsData.Rows.Count > 0 Then
                         portSentToQueuetoProcess = False
                         portMatchFound = False
-                        findFilter = String.Concat("[", Common.Schema.PortDetail.Fields.Name.ToString, "]= '", ciscoPortName.ToString, "'")
+                        findFilter = String.Concat("[", Common.Schema.PortDetail.Fields.Port_Name.ToString, "]= '", ciscoPortName.ToString, "'")
                         dtdd = dtPorts_Sync_CairsData.Select(findFilter)
 
                         If dtdd.Length > 0 Then
@@ -248,9 +248,9 @@ Partial Public Class SwitchSync
                             drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.SwitchGUID)) = m_SwitchGUID
                             ' Matched ports are written in either state, and only a mismatch
                             ' adds to the count.
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.InSync)) = portMatchFound
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName)) = ciscoPortName
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewCardType)) = ciscoCardType
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.DataSame)) = portMatchFound
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Port_Name)) = ciscoPortName
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Card_Type)) = ciscoCardType
                             drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart)) = ciscoStartOp
                             dtSwitchSync_Port_Blank.Rows.Add(drSwitchSync_Port_SendToDB)
                             ''Add the count of records pushed to the Queue. Track the count of records pushed and return 
@@ -264,9 +264,9 @@ Partial Public Class SwitchSync
                             drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.SwitchGUID)) = m_SwitchGUID
                             ' A dump port with no stored record of that name is out of sync
                             ' and is added as a new port when the sync is applied.
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.InSync)) = False
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName)) = ciscoPortName
-                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewCardType)) = ciscoCardType
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.DataSame)) = False
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Port_Name)) = ciscoPortName
+                            drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Card_Type)) = ciscoCardType
                             drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart)) = ciscoStartOp
                             dtSwitchSync_Port_Blank.Rows.Add(drSwitchSync_Port_SendToDB)
                             ''Add the count of records pushed to the Queue. Track the count of records pushed and return 
@@ -280,9 +280,9 @@ Partial Public Class SwitchSync
                         drSwitchSync_Port_SendToDB = dtSwitchSync_Port_Blank.NewRow
                         drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.GUID)) = rowGuid
                         drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.SwitchGUID)) = m_SwitchGUID
-                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.InSync)) = False
-                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName)) = ciscoPortName
-                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewCardType)) = ciscoCardType
+                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.DataSame)) = False
+                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Port_Name)) = ciscoPortName
+                        drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.Card_Type)) = ciscoCardType
                         drSwitchSync_Port_SendToDB(switchPortFieldByName.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart)) = ciscoStartOp
                         dtSwitchSync_Port_Blank.Rows.Add(drSwitchSync_Port_SendToDB)
                         ''Add the count of records pushed to the Queue. Track the count of records pushed and return 
@@ -333,14 +333,14 @@ Partial Public Class SwitchSync
         ' alongside mismatches. It is ANDed with the switch filter through AddGroupToSearch.
         Dim g2 As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
 
-        g2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.InSync.ToString, _
+        g2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.DataSame.ToString, _
     "=", _
     "false", _
     DbType.Boolean, _
     "", _
     Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
-        g2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.InSync.ToString, _
+        g2.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.DataSame.ToString, _
         " IS ", _
         System.DBNull.Value, _
         DbType.Boolean, _
@@ -350,7 +350,7 @@ Partial Public Class SwitchSync
 
 
         Dim s As String
-        s = " ORDER BY " & SwitchSync_CS2100_Port.Fields.OrigPortName.ToString
+        s = " ORDER BY " & SwitchSync_CS2100_Port.Fields.Port_Name.ToString
         Dim listDao As New DAOBase(Nothing)
         ' The default order by port name is passed with the model state to
         ' DoList_OrderByClause, and the clause it returns is the one used.
@@ -377,7 +377,7 @@ Partial Public Class SwitchSync
                 Unique.Utilities.Search.SimpleSqlFunctionType.None))
         ' Only True rows are listed and NULL rows fall in the out-of-sync list, so the two
         ' lists together cover every row for the switch.
-        g.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.InSync.ToString, _
+        g.AddItemToSearch(New Unique.Utilities.Search.Item(SwitchSync_CS2100_Port.Fields.DataSame.ToString, _
                   "=", _
                   "True", _
                   DbType.Boolean, _
@@ -385,7 +385,7 @@ Partial Public Class SwitchSync
                   Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         Dim s As String
-        s = " ORDER BY " & SwitchSync_CS2100_Port.Fields.OrigPortName.ToString
+        s = " ORDER BY " & SwitchSync_CS2100_Port.Fields.Port_Name.ToString
         Dim listDao As New DAOBase(Nothing)
         s = listDao.DoList_OrderByClause(p_modelState, s)
 
@@ -423,7 +423,7 @@ Partial Public Class SwitchSync
             ''Process multiple ports
             CS2100_SavePortMultipleRecords(p_modelState, dtSwitchSyncDataPort, switchGuid, portGroupGuid)
             ''Notify end of sync process
-            p_modelState.HashTable.Item("StatusCode") = Common.Schema.SwitchRequest.ProcessStatus.DataSync_End_Success
+            p_modelState.HashTable.Item("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.Completed
 
             SaveDataSyncLog(p_modelState, switchGuid, dtSwitchSyncDataPort.Rows.Count, enteredCount)
         End If
@@ -436,7 +436,7 @@ Partial Public Class SwitchSync
 
         Dim switchSyncCiscoDataPort As SwitchSync_CS2100_Port = New SwitchSync_CS2100_Port
         Dim drCleanDetailsRecord As DataRow
-        Dim dpd As Common.Schema.PortDetail = New PortDetail
+        Dim dpd As Common.Schema.PortDetail = New Common.Schema.PortDetail
         Dim dtPortGroups As DataTable = GetPortGroup_SwitchGUID(switchGUID)
         Dim dtCairsDataPort As DataTable = GetPortDetailsCairsData(dtPortGroups)
         Dim drPortDetailCisco, drPortDetails As DataRow
@@ -447,31 +447,31 @@ Partial Public Class SwitchSync
         Dim PDC_Match As Boolean
         ' m_UserPrivs must already be set, since the log user name is looked up from its
         ' UserGUID.
-        Dim portChanges_UserName As UserLookup.DTOBasic = GetUserDetails(m_UserPrivs.UserGUID)
+        Dim portChanges_UserName As DTO.Table.UserLookup.DTOBasic = GetUserDetails(m_UserPrivs.UserGUID)
         Dim portAction As Byte = 0
         Dim s As String = ""
 
 
         ''get cleandetails recd fn and iterate through all of the throughput GUIDS on the GridView
         For Each drCleanDetailsRecord In dtSwitchSyncDataPort.Rows
-            Dim cleanportName As String = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName))
+            Dim cleanportName As String = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.Port_Name))
 
             ''look for pdRecord = cleanPort
             PDC_Match = False
             ' This is a linear search by name. The first stored port with that name is
             ' updated, and later duplicates are left as they are.
             For Each drPortDetailCisco In dtCairsDataPort.Rows
-                pdRecord = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Name))
+                pdRecord = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Port_Name))
 
                 ''access row where cleanPort = dataPort
                 If cleanportName = pdRecord Then
                     PDC_Match = True
                     ' Rows from the first sync pass carry the stored values in NewCardType and
                     ' NewPortStart, so applying them writes the same values back.
-                    drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewCardType))
+                    drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.Card_Type))
                     drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart))
 
-                    Dim pdName As String = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Name))
+                    Dim pdName As String = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Port_Name))
 
                     Dim pdCardNames As String
                     Dim pdCardValue As Integer = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type))
@@ -479,7 +479,7 @@ Partial Public Class SwitchSync
                     ' is used as a position in that list. The name is right only while
                     ' PortDetail.CardType is numbered 0, 1, 2 and so on without gaps, and a
                     ' value past the last member throws IndexOutOfRangeException.
-                    pdCardNames = System.Enum.GetNames(GetType(PortDetail.CardType)).GetValue(pdCardValue).ToString
+                    pdCardNames = System.Enum.GetNames(GetType(Common.Schema.PortDetail.CardType)).GetValue(pdCardValue).ToString
 
                     Dim pdStartOp As String = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option))
 
@@ -487,15 +487,15 @@ Partial Public Class SwitchSync
                     ' The StartType column holds a PortDetail.StartOption value (new rows get
                     ' StartOption.UserDefined below), so it is looked up in that enum. The
                     ' StartOption column is read as text and logged unchanged.
-                    Dim pdstartOpValue As Integer = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.StartType))
-                    pdstartOpName = System.Enum.GetNames(GetType(PortDetail.StartOption)).GetValue(pdstartOpValue).ToString
+                    Dim pdstartOpValue As Integer = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option))
+                    pdstartOpName = System.Enum.GetNames(GetType(Common.Schema.PortDetail.StartOption)).GetValue(pdstartOpValue).ToString
 
                     Dim tempLock As Boolean = drPortDetailCisco(dpd.Fn(Common.Schema.PortDetail.Fields.IsLocked))
 
-                    s = Common.Schema.PortDetail.Fields.Name.ToString & " = " & pdName
+                    s = Common.Schema.PortDetail.Fields.Port_Name.ToString & " = " & pdName
                     s &= ", " & Common.Schema.PortDetail.Fields.Card_Type.ToString & " = " & pdCardNames
                     s &= ", " & Common.Schema.PortDetail.Fields.Start_Option.ToString & " = " & pdStartOp
-                    s &= ", " & Common.Schema.PortDetail.Fields.StartType.ToString & " = " & pdstartOpName
+                    s &= ", " & Common.Schema.PortDetail.Fields.Start_Option.ToString & " = " & pdstartOpName
                     s &= ", " & Common.Schema.PortDetail.Fields.IsLocked.ToString & " = " & tempLock.ToString
 
                     Exit For
@@ -509,31 +509,31 @@ Partial Public Class SwitchSync
                 drPortDetails = dtCairsDataPort.NewRow()
                 drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.GUID)) = System.Guid.NewGuid
                 drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID)) = portGroupGUID
-                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Name)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.OrigPortName))
-                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewCardType))
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Port_Name)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.Port_Name))
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.Card_Type))
                 drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option)) = drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.NewPortStart))
-                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.StartType)) = Common.Schema.PortDetail.StartOption.UserDefined
+                drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option)) = Common.Schema.PortDetail.StartOption.UserDefined
                 drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.IsLocked)) = False
                 dtCairsDataPort.Rows.Add(drPortDetails)
 
-                Dim pdName As String = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Name))
+                Dim pdName As String = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Port_Name))
 
                 Dim pdCardNames As String
                 Dim pdCardValue As Integer = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Card_Type))
-                pdCardNames = System.Enum.GetNames(GetType(PortDetail.CardType)).GetValue(pdCardValue).ToString
+                pdCardNames = System.Enum.GetNames(GetType(Common.Schema.PortDetail.CardType)).GetValue(pdCardValue).ToString
 
                 Dim pdStartOp As String = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option))
 
                 Dim pdstartOpName As String
-                Dim pdstartOpValue As Integer = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.StartType))
-                pdstartOpName = System.Enum.GetNames(GetType(PortDetail.StartOption)).GetValue(pdstartOpValue).ToString
+                Dim pdstartOpValue As Integer = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.Start_Option))
+                pdstartOpName = System.Enum.GetNames(GetType(Common.Schema.PortDetail.StartOption)).GetValue(pdstartOpValue).ToString
 
                 Dim tempLock As Boolean = drPortDetails(dpd.Fn(Common.Schema.PortDetail.Fields.IsLocked))
 
-                s = Common.Schema.PortDetail.Fields.Name.ToString & " = " & pdName
+                s = Common.Schema.PortDetail.Fields.Port_Name.ToString & " = " & pdName
                 s &= ", " & Common.Schema.PortDetail.Fields.Card_Type.ToString & " = " & pdCardNames
                 s &= ", " & Common.Schema.PortDetail.Fields.Start_Option.ToString & " = " & pdStartOp
-                s &= ", " & Common.Schema.PortDetail.Fields.StartType.ToString & " = " & pdstartOpName
+                s &= ", " & Common.Schema.PortDetail.Fields.Start_Option.ToString & " = " & pdstartOpName
                 s &= ", " & Common.Schema.PortDetail.Fields.IsLocked.ToString & " = " & tempLock.ToString
 
             End If
@@ -547,13 +547,13 @@ Partial Public Class SwitchSync
             ' same action.
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.PortAction)) = portAction
             ' LogDate takes local time from Now.
-            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.LogDate)) = Now
+            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.Date_Time)) = Now
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.User_Name)) = portChanges_UserName.UserName
-            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.Details)) = s
+            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.DataImported)) = s
             dtssiDatalog_Blank.Rows.Add(drssiLog_Blank)
 
             ''update CS2100Port_Sync table - IsSync. Save this data after the for each loop for all records
-            drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.InSync)) = True
+            drCleanDetailsRecord(switchSyncCiscoDataPort.Fn(SwitchSync_CS2100_Port.Fields.DataSame)) = True
         Next
 
         ''update the details back

@@ -93,7 +93,7 @@ Partial Public Class SwitchSync
         ''' </summary>
         Private Function CreateSqlQueryNumberPlanListing(ByVal dumpRange As String) As List(Of Guid)
             Dim sqlval As String
-            Dim strNumber As String = CType(Unique.CAIRS.Common.Schema.NumberPlanListing.Fields.sqlDirectoryNumber, Unique.CAIRS.Common.Schema.NumberPlanListing.Fields).ToString()
+            Dim strNumber As String = CType(Unique.CAIRS.Common.Schema.NumberPlanListing.Fields.Directory_Number, Unique.CAIRS.Common.Schema.NumberPlanListing.Fields).ToString()
             Dim startvalue As String = ""
             Dim endvalue As String = ""
             ' The range is "start&&end", or a single number without "&&". For example,
@@ -195,7 +195,7 @@ Partial Public Class SwitchSync
         ''' Tells whether a report row's ConfiguredSet falls within dumpRange.
         ''' </summary>
         Private Function FilterReportResults(ByVal drSwitchReportData As DataRow, ByVal dumpRange As String) As Boolean
-            Dim strHiPathNumber As String = drSwitchReportData.Item(CType(Unique.CAIRS.Common.Schema.Utility.SwitchReportFields.HiPath.ConfiguredSet, Unique.CAIRS.Common.Schema.Utility.SwitchReportFields.HiPath).ToString).ToString
+            Dim strHiPathNumber As String = drSwitchReportData.Item(Unique.CAIRS.Common.Schema.Utility.SwitchReportFields.HiPath.ConfiguredSet.STNO.ToString).ToString
             Dim strBegin As String = ""
             Dim strEnd As String = ""
             ' Range bounds and the set number are converted with CInt, so they must all be
@@ -583,7 +583,7 @@ Partial Public Class SwitchSync
             'it's connected to a switch through the number plan switch association table.
             cmdBuilder.AddRawSQLText("SELECT NumberPlanMain.* FROM NumberPlanMain INNER JOIN ")
             cmdBuilder.AddRawSQLText("NumberPlanSwitchAssociation ON " & CType(Unique.CAIRS.Common.Schema.NumberPlanMain.Fields.GUID, Unique.CAIRS.Common.Schema.NumberPlanMain.Fields).ToString + " = ")
-            cmdBuilder.AddRawSQLText(CType(Unique.CAIRS.Common.Schema.NumberPlanSwitchAssociation.Fields.NumberPlanMainGUID, Unique.CAIRS.Common.Schema.NumberPlanSwitchAssociation.Fields).ToString & " WHERE ")
+            cmdBuilder.AddRawSQLText(CType(Unique.CAIRS.Common.Schema.NumberPlanSwitchAssociation.Fields.NumberPlanGUID, Unique.CAIRS.Common.Schema.NumberPlanSwitchAssociation.Fields).ToString & " WHERE ")
             ' The unqualified SwitchGUID is the association table's column, since NumberPlanMain
             ' has none.
             cmdBuilder.AddSQLExpression("SwitchGUID", "=", switchGuid, DbType.Guid)

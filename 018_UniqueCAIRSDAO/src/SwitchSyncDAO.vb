@@ -230,7 +230,7 @@ Partial Public Class SwitchSync
             Dim viewSTBS As New CAIRS.Common.Schema.View.SetTypeBySwitchGUID
 
             sqlBuilder.AddRawSQLText("SELECT DISTINCT " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount, True) & " FROM " & view.ViewName & " INNER JOIN " &
-                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SetTypeGUID, True) & " WHERE " & _
+                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.GUID, True) & " WHERE " & _
                 view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeName, True) & " = ")
             sqlBuilder.AddSQLParameter(view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeName, False), setName, DbType.String)
             sqlBuilder.AddRawSQLText(" AND " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SwitchGUID, True) & " = ")
@@ -255,7 +255,7 @@ Partial Public Class SwitchSync
             Dim viewSTBS As New CAIRS.Common.Schema.View.SetTypeBySwitchGUID
 
             sqlBuilder.AddRawSQLText("SELECT DISTINCT " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount, True) & " FROM " & view.ViewName & " INNER JOIN " &
-                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SetTypeGUID, True) & " WHERE " & _
+                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.GUID, True) & " WHERE " & _
                 view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeCommonName, True) & " = ")
             sqlBuilder.AddSQLParameter(view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeCommonName, False), setName, DbType.String)
             sqlBuilder.AddRawSQLText(" AND " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SwitchGUID, True) & " = ")
@@ -288,7 +288,7 @@ Partial Public Class SwitchSync
         Private Function GetExpansionModule(expName As String, switchType As Integer) As Guid
             Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(BaseDaoHelper)
             sqlBuilder.AddRawSQLText("SELECT " & CAIRS.Common.Schema.ExpansionModule.Fields.GUID.ToString & " FROM ExpansionModule WHERE ")
-            sqlBuilder.AddSQLExpression(CAIRS.Common.Schema.ExpansionModule.Fields.Name.ToString, "=", expName, DbType.String)
+            sqlBuilder.AddSQLExpression(CAIRS.Common.Schema.ExpansionModule.Fields.Expansion_Module.ToString, "=", expName, DbType.String)
             sqlBuilder.AddRawSQLText(" AND ")
             sqlBuilder.AddSQLExpression(CAIRS.Common.Schema.ExpansionModule.Fields.Switch_Type.ToString, "=", switchType, DbType.Int32)
             Dim retVal = BaseDaoHelper.DB.ExecuteScalar(sqlBuilder.BuildDbCommand(True))
@@ -421,20 +421,20 @@ Partial Public Class SwitchSync
                                     ' When COS or COR is set, the matching COSGUID or CORGUID
                                     ' is filled as well, but only when the lookup finds one. A
                                     ' miss leaves that column as it was.
-                                    If internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.COS.ToString Then
+                                    If internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString Then
                                         Dim cosGuid As Guid = m_ConfigSetCommands.CmdSelectCosNameByCos.LoadGuid(switchGuid, GuidHelper.ObjectToGuid(val))
                                         If cosGuid <> Guid.Empty Then
-                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.COSGUID.ToString) = cosGuid
-                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.COSGUID.ToString) Then
-                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.COSGUID.ToString)
+                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString) = cosGuid
+                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString) Then
+                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
                                             End If
                                         End If
-                                    ElseIf internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.COR.ToString Then
+                                    ElseIf internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString Then
                                         Dim corGuid As Guid = m_ConfigSetCommands.CmdSelectCorNameByCor.LoadGuid(switchGuid, GuidHelper.ObjectToGuid(val))
                                         If corGuid <> Guid.Empty Then
-                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.CORGUID.ToString) = corGuid
-                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.CORGUID.ToString) Then
-                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.CORGUID.ToString)
+                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString) = corGuid
+                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString) Then
+                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
                                             End If
                                         End If
                                     End If
@@ -493,21 +493,21 @@ Partial Public Class SwitchSync
                                     setBtnData(internalName) = val
 
 
-                                    If internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.COS.ToString Then
+                                    If internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString Then
                                         Dim cosGuid As Guid = m_ConfigSetCommands.CmdSelectCosNameByCos.LoadGuid(switchGuid, GuidHelper.ObjectToGuid(val))
                                         If cosGuid <> Guid.Empty Then
-                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.COSGUID.ToString) = cosGuid
-                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.COSGUID.ToString) Then
-                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.COSGUID.ToString)
+                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString) = cosGuid
+                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString) Then
+                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
                                             End If
                                         End If
-                                    ElseIf internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.COR.ToString Then
+                                    ElseIf internalName = CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString Then
                                         'Get the COR by the COR Number
                                         Dim corGuid As Guid = m_ConfigSetCommands.CmdSelectCorNameByCor.LoadGuid(switchGuid, GuidHelper.ObjectToGuid(val))
                                         If corGuid <> Guid.Empty Then
-                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.CORGUID.ToString) = corGuid
-                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.CORGUID.ToString) Then
-                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.CORGUID.ToString)
+                                            setBtnData(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString) = corGuid
+                                            If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString) Then
+                                                syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
                                             End If
                                         End If
                                     End If

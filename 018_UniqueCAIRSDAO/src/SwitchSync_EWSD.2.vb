@@ -115,28 +115,28 @@ Partial Public Class SwitchSync
                         If matched = False Then
                             newGyuid = Guid.NewGuid
                             drSwitchSyncData = dtSwitchSyncData.NewRow
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncID, False)) = newGyuid
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = DBNull.Value
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.PosID, False)) = LNO
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirNum, False)) = LCMD
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position, False)) = LNO
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number, False)) = LCMD
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Extension, False)) = LCMD_CAIRS
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Message, False)) = "Entire record does not exist in Switch"
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = "Entire record does not exist in Switch"
                             dtSwitchSyncData.Rows.Add(drSwitchSyncData)
                             outOfSyncCount += 1
                         End If
                     Else
                         newGyuid = Guid.NewGuid
                         drSwitchSyncData = dtSwitchSyncData.NewRow
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncID, False)) = newGyuid
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = DBNull.Value
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.PosID, False)) = LNO
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirNum, False)) = LCMD
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position, False)) = LNO
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number, False)) = LCMD
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Extension, False)) = LCMD_CAIRS
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Message, False)) = "Entire record does not exist in Switch"
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = "Entire record does not exist in Switch"
                         dtSwitchSyncData.Rows.Add(drSwitchSyncData)
                         outOfSyncCount += 1
                     End If
@@ -210,17 +210,17 @@ Partial Public Class SwitchSync
                         If matched = True Then
                             newGyuid = Guid.NewGuid
                             drSwitchSyncData = dtSwitchSyncData.NewRow
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncID, False)) = newGyuid
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                             ' Matched rows are saved too, with Partial True and an empty
                             ' message. Only rows whose numbers differ (Partial False) add to
                             ' the count below.
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = matched_difLCMD
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid_SD
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.PosID, False)) = LNO_SD
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirNum, False)) = LCMD_SD
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position, False)) = LNO_SD
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number, False)) = LCMD_SD
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Extension, False)) = LCMD_CAIRS_SD
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Message, False)) = errrorMsg
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = errrorMsg
                             dtSwitchSyncData.Rows.Add(drSwitchSyncData)
 
                             If Not matched_difLCMD Then outOfSyncCount += 1
@@ -239,17 +239,17 @@ Partial Public Class SwitchSync
 
                         newGyuid = Guid.NewGuid
                         drSwitchSyncData = dtSwitchSyncData.NewRow
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncID, False)) = newGyuid
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                         ' Rows that exist only in the switch get Partial False, while rows
                         ' that exist only in CAIRS get DBNull in the first check, so the two
                         ' kinds stay apart.
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = False
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid_SD
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.PosID, False)) = LNO_SD
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirNum, False)) = LCMD_SD
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position, False)) = LNO_SD
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number, False)) = LCMD_SD
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Extension, False)) = LCMD_CAIRS_SD
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Message, False)) = "Entire record does not exist in Cairs"
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = "Entire record does not exist in Cairs"
                         dtSwitchSyncData.Rows.Add(drSwitchSyncData)
                         outOfSyncCount += 1
                     Else
@@ -260,14 +260,14 @@ Partial Public Class SwitchSync
 
                         newGyuid = Guid.NewGuid
                         drSwitchSyncData = dtSwitchSyncData.NewRow
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncID, False)) = newGyuid
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = False
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid_SD
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.PosID, False)) = LNO_SD
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirNum, False)) = LCMD_SD
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position, False)) = LNO_SD
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number, False)) = LCMD_SD
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Extension, False)) = LCMD_CAIRS_SD
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Message, False)) = "Entire record does not exist in Cairs"
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = "Entire record does not exist in Cairs"
                         dtSwitchSyncData.Rows.Add(drSwitchSyncData)
                         outOfSyncCount += 1
                     End If
@@ -303,7 +303,7 @@ Partial Public Class SwitchSync
         ' These edits are saved only after the hunt group record is created below. If creation
         ' throws, the sync row stays unchanged in the database.
         drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = True
-        drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Message, False)) = ""
+        drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = ""
         Dim tmpSwitchGuid As Guid = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False))
         Dim syncType As Byte = DTO.SwitchHuntGroup.SyncType.HuntGroupData
         ' The switch type is fixed at 1 here, whereas the sync pass reads it from the switch
@@ -345,11 +345,11 @@ Partial Public Class SwitchSync
         ' 1. When importMultiRec is True, each failure sets multiErrMsg and jumps to cleanup,
         ' returning False; otherwise it throws UniqueException.
         Dim objSwitchSyncDataHuntGroup As SwitchSync_EWSD_HuntGroup = New SwitchSync_EWSD_HuntGroup
-        Dim switchSyncID As Guid = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchSyncID, False))
+        Dim switchSyncID As Guid = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False))
         Dim switchGUID As Guid = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False))
         Dim hgid As String = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False))
-        Dim LNO As Integer = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.PosID, False))
-        Dim LCMD As String = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirNum, False))
+        Dim LNO As Integer = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position, False))
+        Dim LCMD As String = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number, False))
         Dim LCMD_CAIRS As String = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Extension, False))
         Dim returnVal As Boolean = False
 
@@ -384,7 +384,7 @@ Partial Public Class SwitchSync
             Dim objDirectoryLine As New Common.Schema.DirectoryLine
 
             Dim dirLineRow As DataRow = dtDirectoryLine_NumberPlanListing.Rows(0)
-            DirectoryuidGuid = dirLineRow.Item(objDirectoryLine.Fn(Common.Schema.DirectoryLine.Fields.DirectoryLineuid, False))
+            DirectoryuidGuid = dirLineRow.Item(objDirectoryLine.Fn(Common.Schema.DirectoryLine.Fields.GUID, False))
         Else
             If importMultiRec Then
                 multiErrMsg = "Cannot assign Hunt Groups; Directory Numbers not assigned"

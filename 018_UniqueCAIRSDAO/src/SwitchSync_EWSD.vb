@@ -298,7 +298,7 @@ Partial Public Class SwitchSync
                 ' A DBNull in any hunt group column, including the password, throws on
                 ' conversion.
                 Dim DN As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
-                Dim positionNumber As Integer = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.PositionNumber)), Integer)
+                Dim positionNumber As Integer = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Position)), Integer)
                 Dim incomingPassword As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.IncomingPassword)), String)
                 Dim name As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Name)), String)
 
@@ -306,7 +306,7 @@ Partial Public Class SwitchSync
                     l_message = "DELETED RECORD: "
                 End If
                 l_message = l_message & Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number.ToString() & " = " & DN
-                l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.PositionNumber.ToString() & " = " & CStr(positionNumber)
+                l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Position.ToString() & " = " & CStr(positionNumber)
                 ' The password itself is not written to the log
                 l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.IncomingPassword.ToString() & " = " & If(incomingPassword <> "", "********", "")
                 l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Name.ToString() & " = " & name
@@ -323,12 +323,12 @@ Partial Public Class SwitchSync
         Dim dtRowNew As DataRow = dtSyncLogImport.NewRow
         dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.GUID)) = Guid.NewGuid
         dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.SwitchGUID)) = switchGUID
-        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.Type)) = syncType
+        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.SyncType)) = syncType
         ' Now is local time, not UTC.
-        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.Time)) = Now
+        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.Date_Time)) = Now
         ' The UserFullName column receives the user's UserName.
-        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.UserFullName)) = fullUserList.UserName
-        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.Message)) = l_message
+        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.User_Name)) = fullUserList.UserName
+        dtRowNew(newSyncImportLog.Fn(Schema.SwitchSyncImportLog.Fields.DataImported)) = l_message
 
         dtSyncLogImport.Rows.Add(dtRowNew)
         'Save new Switch sync log record for Import

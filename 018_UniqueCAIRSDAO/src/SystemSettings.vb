@@ -25,7 +25,7 @@ Public Class SystemSettings
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim settingsHelper As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SystemSettings, "SystemSettings")
-        settingsHelper.PrimarySortField = Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type.ToString
+        settingsHelper.PrimarySortField = Unique.CAIRS.Common.Schema.SystemSettings.Fields.Category.ToString
         settingsHelper.SourceSchema = New Unique.CAIRS.Common.Schema.SystemSettings
         ' DoSelect reaches these display names through m_settings, while Do_List,
         ' Do_InsertBegin and Do_Insert pass the same names as literals. Renaming one needs the
@@ -55,7 +55,7 @@ Public Class SystemSettings
 
         ' Ticketing_Type is paired with Field_Name as the row key in every lookup, update and
         ' delete of a single row in this class.
-        Dim Value_field As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)
+        Dim Value_field As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Category)
 
         ' When the request carries a setting name, the row is looked up by name and
         ' Ticketing_Type. The Ticketing_Type entry must then be present too, because a missing
@@ -66,10 +66,10 @@ Public Class SystemSettings
 
             Dim DBuilder As New DisplayBuilderHelper
             Dim Name_Field_Local As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)
-            Dim Value_Field_Local As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)
+            Dim Value_Field_Local As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Category)
             Dim search As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
-            search.AddItemToSearch(New Unique.Utilities.Search.Item(Name_Field_Local, "=", Name))
-            search.AddItemToSearch(New Unique.Utilities.Search.Item(Value_Field_Local, "=", value))
+            search.AddItemToSearch(New Unique.Utilities.Search.Item(Name_Field_Local, "=", Name, DbType.String))
+            search.AddItemToSearch(New Unique.Utilities.Search.Item(Value_Field_Local, "=", value, DbType.String))
             Dim ds As DataSet = DBuilder.BuildDisplayDataByUserPrivileges(m_settings.Displays.InsertUpdate,
                                                                           m_UserPrivs, search,
                                                                           Me.DoList_OrderByClause())
@@ -163,7 +163,7 @@ Public Class SystemSettings
         Dim dt As DataTable = ds.Tables(0)
         Dim name_fied As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)
 
-        Dim value_fied As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)
+        Dim value_fied As String = ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Category)
 
 
         Dim dao As New DAOHelper
@@ -247,7 +247,7 @@ Public Class SystemSettings
 
 
         Dim Name As String = CType(p_modelState.HashTable(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name)), String).ToString()
-        Dim value As String = CType(p_modelState.HashTable(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type)), String).ToString()
+        Dim value As String = CType(p_modelState.HashTable(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Category)), String).ToString()
 
         Dim adapter As DbDataAdapter = dao.GetAdapterWithCommandBuilder()
         Dim conn As DbConnection = dao.DB.CreateConnection()
@@ -261,7 +261,7 @@ Public Class SystemSettings
 
         selectCommand.AddRawSQLText(" AND ")
 
-        selectCommand.AddSQLExpression(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Ticketing_Type), "=", value.ToString(), DbType.String)
+        selectCommand.AddSQLExpression(ss.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Category), "=", value.ToString(), DbType.String)
 
         adapter.SelectCommand = selectCommand.BuildDbCommand()
         ' The connection is left closed here. Fill and FillSchema open it for the call and
@@ -327,7 +327,7 @@ Public Class SystemSettings
 
         Dim selectCommand As New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        selectCommand.AddRawSQLText("SELECT " & schSettings.Fn(Common.Schema.SystemSettings.Fields.Field_Value, False))
+        selectCommand.AddRawSQLText("SELECT " & schSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Value, False))
         selectCommand.AddRawSQLText(" FROM " & schSettings.TableName)
         selectCommand.AddRawSQLText(" WHERE ")
 
@@ -346,7 +346,7 @@ Public Class SystemSettings
         ' Both the name and the Ticketing_Type entries must be present. A missing entry makes
         ' ToString throw before anything is deleted.
         Dim name As String = p_modelState.HashTable(schSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)).ToString
-        Dim value As String = p_modelState.HashTable(schSettings.Fn(Common.Schema.SystemSettings.Fields.Ticketing_Type)).ToString
+        Dim value As String = p_modelState.HashTable(schSettings.Fn(Common.Schema.SystemSettings.Fields.Category)).ToString
 
         Dim dao As New DAOHelper
         Dim adapter As DbDataAdapter
@@ -364,7 +364,7 @@ Public Class SystemSettings
         updateCommand.AddRawSQLText(" WHERE ")
         updateCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Setting_Name), "=", name, DbType.String)
         updateCommand.AddRawSQLText(" AND ")
-        updateCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Ticketing_Type), "=", value, DbType.String)
+        updateCommand.AddSQLExpression(schSettings.Fn(Common.Schema.SystemSettings.Fields.Category), "=", value, DbType.String)
         adapter.DeleteCommand = updateCommand.BuildDbCommand()
         adapter.DeleteCommand.Connection = conn
         adapter.DeleteCommand.ExecuteNonQuery()

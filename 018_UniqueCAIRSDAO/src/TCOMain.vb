@@ -270,7 +270,7 @@ Public Class TCOMain
         ' A column name missing from the table gives Nothing here, so .Ordinal throws a
         ' NullReferenceException.
         ordCurrManagerGuid = lr_DataTable.Columns.Item(assocListSchema.FnAdditional(managerField)).Ordinal
-        ordCurrSubscriberGuid = lr_DataTable.Columns.Item(assocListSchema.Fn(Schema.SubscriberMain.Fields.SubscriberGUID, False)).Ordinal
+        ordCurrSubscriberGuid = lr_DataTable.Columns.Item(assocListSchema.Fn(Schema.SubscriberMain.Fields.GUID, False)).Ordinal
         ordNewSubscriberGuid = lr_DataTableTcoSub.Columns.Item(schTCOSub.FnGuid).Ordinal
         fnNewManagerGuid = schTCOSub.FnManagerGuid
         ordNewManagerGuid = lr_DataTableTcoSub.Columns.Item(fnNewManagerGuid).Ordinal

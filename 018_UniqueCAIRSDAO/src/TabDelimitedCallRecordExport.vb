@@ -182,7 +182,7 @@ Friend Class TabDelimitedCallRecordExport
 			sqlBuilder.AddSelectClause()
 			sqlBuilder.AddRawSQLText(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.CallType))
 			sqlBuilder.AddCommaToSQLText()
-			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.TypeOfService))
+			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Type_of_Service_Name))
 			sqlBuilder.AddCommaToSQLText()
 			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Mission_Funded))
 
@@ -190,7 +190,7 @@ Friend Class TabDelimitedCallRecordExport
 			sqlBuilder.AddInnerJoin(Me.SchCallType.TableName(),
 									Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.TypeofService),
 									Me.SchTypeOfService.TableName(),
-									Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.TypeOfServicePK))
+									Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.GUID))
 		End Sub
 
 		Friend Function LoadData() As Dictionary(Of String, TypeOfServiceInfo)
@@ -201,7 +201,7 @@ Friend Class TabDelimitedCallRecordExport
 				' type of service is shown.
 				If dr.HasRows Then
 					Dim ordCallType = dr.GetOrdinal(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.CallType))
-					Dim ordTypeOfService = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.TypeOfService))
+					Dim ordTypeOfService = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Type_of_Service_Name))
 					Dim ordMissionFunded = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Mission_Funded))
 
 					While dr.Read
@@ -275,7 +275,7 @@ Friend Class TabDelimitedCallRecordExport
 			sqlBuilder.AddInnerJoin(Me.SchBilledHistory.TableName(),
 									Me.SchBilledHistory.Fn(Common.Schema.BilledHistory.Fields.AccountPK),
 									Me.SchAccount.TableName(),
-									Me.SchAccount.Fn(Common.Schema.BillingAccount.Fields.AccountPK))
+									Me.SchAccount.Fn(Common.Schema.BillingAccount.Fields.GUID))
 
 			sqlBuilder.AddWhereClause()
 			' The parameter is created once and its index is kept. LoadMissionFundedForBill

@@ -123,14 +123,14 @@ Public Class TdmToVoipConversionAssociations
         Dim dv As New DataView(ds.Tables(0))
         ' The True argument makes the rows distinct, so each group name appears once however many
         ' fields it has.
-        Dim dt As DataTable = dv.ToTable(True, Common.Schema.TDMToVoipAssociationItems.Fields.FieldGroupName.ToString)
+        Dim dt As DataTable = dv.ToTable(True, Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString)
         Dim listOfCurrentFieldGroups As List(Of String) = ConvertOneColumnTableToList(dt)
         If listOfCurrentFieldGroups Is Nothing Then Return Nothing
 
         If sType = DTO.Table.Switch.SwitchType.AS5300 Then
             resultList = CompareAgainstVoIpFields(listOfCurrentFieldGroups _
                                                , [Enum].GetNames(GetType(SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.AS5300.GroupNames)))
-        ElseIf sType = DTO.Table.Switch.SwitchType.Cisco Then
+        ElseIf sType = DTO.Table.Switch.SwitchType.Unified_Communications_Manager Then
             resultList = CompareAgainstVoIpFields(listOfCurrentFieldGroups _
                                                , [Enum].GetNames(GetType(SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.Cisco.GroupNames)))
         End If
@@ -166,7 +166,7 @@ Public Class TdmToVoipConversionAssociations
         Dim dv As New DataView(ds.Tables(0))
         ' The distinct group list is taken before the Clear below, because the Clear drops
         ' ds.Tables(0), the table this view reads from.
-        Dim dt As DataTable = dv.ToTable(True, Common.Schema.TDMToVoipAssociationItems.Fields.FieldGroupName.ToString)
+        Dim dt As DataTable = dv.ToTable(True, Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString)
         ds.Tables.Clear()
 
         Dim dr As DataRow
@@ -180,9 +180,9 @@ Public Class TdmToVoipConversionAssociations
                 .AddRawSQLText($"SELECT * FROM {assocSchema.TableName} WHERE ")
                 .AddSQLExpression(Common.Schema.TDMToVoipAssociationItems.Fields.TDMToVoipAssociationMainGuid.ToString, "=", assocGuid, DbType.Guid)
                 .AddAndClause()
-                .AddSQLExpression(Common.Schema.TDMToVoipAssociationItems.Fields.FieldGroupName.ToString, "=", fieldGroupName, DbType.String)
+                .AddSQLExpression(Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString, "=", fieldGroupName, DbType.String)
                 ' This sort is the only ordering the per-group tables get.
-                .AddRawSQLText($" ORDER BY {Common.Schema.TDMToVoipAssociationItems.Fields.FieldName.ToString}")
+                .AddRawSQLText($" ORDER BY {Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString}")
 
                 Dim cmd = .BuildDbCommand(True)
                 tempDS = dao.DB.ExecuteDataSet(cmd)
@@ -207,7 +207,7 @@ Public Class TdmToVoipConversionAssociations
     ''' </summary>
     Private Sub InsertDefaultValuesBasedOnToSwitch(ByVal switchType As DTO.Table.Switch.SwitchType, ByVal assocGuid As Guid)
         Select Case switchType
-            Case DTO.Table.Switch.SwitchType.Cisco
+            Case DTO.Table.Switch.SwitchType.Unified_Communications_Manager
                 DoCiscoInitialFields(assocGuid)
 
             Case DTO.Table.Switch.SwitchType.AS5300
@@ -458,7 +458,7 @@ Public Class TdmToVoipConversionAssociations
             Dim DCB As New DAOHelper.DAOCommandBuilder(DAOH)
             With DCB
                 .AddRawSQLText($"INSERT INTO {assocItemsSchema.TableName}")
-                .AddRawSQLText($"({Common.Schema.TDMToVoipAssociationItems.Fields.GUID.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.TDMToVoipAssociationMainGuid.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.FieldGroupName.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.FieldName.ToString}," _
+                .AddRawSQLText($"({Common.Schema.TDMToVoipAssociationItems.Fields.GUID.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.TDMToVoipAssociationMainGuid.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString},{Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString}," _
                               & $"{Common.Schema.TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString}, {Common.Schema.TDMToVoipAssociationItems.Fields.Default_Value.ToString})")
                 .AddRawSQLText("VALUES (")
                 Dim items As New Common.Schema.TDMToVoipAssociationItems
@@ -468,9 +468,9 @@ Public Class TdmToVoipConversionAssociations
                 .AddRawSQLText(",")
                 .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.TDMToVoipAssociationMainGuid), assocSetGuid, DbType.Guid)
                 .AddRawSQLText(",")
-                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.FieldGroupName), fieldGroupName, DbType.String)
+                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field_Group), fieldGroupName, DbType.String)
                 .AddRawSQLText(",")
-                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.FieldName), fieldName, DbType.String)
+                .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.To_Switch_Field), fieldName, DbType.String)
                 .AddRawSQLText(",")
                 .AddSQLParameter(items.Fn(Common.Schema.TDMToVoipAssociationItems.Fields.From_Switch_Field), fromSwitchField, DbType.String)
                 .AddRawSQLText(",")

@@ -81,11 +81,11 @@ Public Class Terminal
      searchItem.ParameterValue = mergeTerminalGuid
      Dim mergeConnTable As Data.DataTable = DoSelectWithoutDisplay(connectionTable.TableName, searchItem, True, Nothing)
      For Each dRow As Data.DataRow In keepConnTable.Rows
-       existingGroupGuids.Add(CType(dRow(connectionTable.Fn(Schema.TerminalConnection.Fields.GroupGuid)), Guid))
+       existingGroupGuids.Add(CType(dRow(connectionTable.Fn(Schema.TerminalConnection.Fields.ConnectionGroupGUID)), Guid))
      Next
 
      For Each dRow As Data.DataRow In mergeConnTable.Rows
-       Dim groupGuid As Guid = CType(dRow(connectionTable.Fn(Schema.TerminalConnection.Fields.GroupGuid)), Guid)
+       Dim groupGuid As Guid = CType(dRow(connectionTable.Fn(Schema.TerminalConnection.Fields.ConnectionGroupGUID)), Guid)
        ' A group already on the keep terminal stops the merge before anything is written. Each
        ' group is also added to the list, so the merge stops if the merge terminal itself holds
        ' the same group twice.
@@ -354,7 +354,7 @@ Public Class Terminal
                                      ByVal groupGUID As Guid) As Boolean
    Dim terminalConn As New Schema.TerminalConnection
    Dim termGUIDField As String = terminalConn.Fn(Schema.TerminalConnection.Fields.TerminalGuid)
-   Dim groupGUIDField As String = terminalConn.Fn(Schema.TerminalConnection.Fields.GroupGuid)
+   Dim groupGUIDField As String = terminalConn.Fn(Schema.TerminalConnection.Fields.ConnectionGroupGUID)
    Dim searchGroup As New Search.Group(Search.SearchOperator.[AND])
    Dim searchTermGUID As New Search.Item(termGUIDField, "=", newTerminalGUID, DbType.Guid)
    Dim searchGroupGUID As New Search.Item(groupGUIDField, "=", groupGUID, DbType.Guid)
@@ -402,7 +402,7 @@ Public Class Terminal
 
    Dim searchTerminalGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
-   Dim searchGroupGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.ConnectionGroupGuid), _
+   Dim searchGroupGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.GroupGUID), _
                                          "=", groupGUID, DbType.Guid)
    Dim searchBeginFiberPathNumother As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.Path_Number), _
                                          ">=", beginPath, _
@@ -429,7 +429,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
 
    Dim searchTerminalGUID As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
-   Dim searchGroupGUID As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.ConnectionGroupGuid), _
+   Dim searchGroupGUID As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.GroupGUID), _
                                          "=", groupGUID, DbType.Guid)
    Dim searchBeginFiberPathNumother As New Search.Item(connectionDetails.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.Path_Number), _
                                          ">=", beginPath, _
@@ -452,7 +452,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
    connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
    Dim searchTerminalGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
-   Dim searchGroupGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.ConnectionGroupGuid), _
+   Dim searchGroupGUID As New Search.Item(terminalConn.Fn(Schema.View.ConnectionGroupMultipleList.Fields.GroupGUID), _
                                          "=", groupGUID, DbType.Guid)
    connGroupGUID.Items.Add(searchTerminalGUID)
    connGroupGUID.Items.Add(searchGroupGUID)
@@ -522,7 +522,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
    Dim connectionGrpList As New Schema.View.ConnectionGroupCrossImportDetailList
    Dim detailGUID As Guid
    For Each dRow As DataRow In dTable.Rows
-     detailGUID = Unique.Utilities.GuidHelper.ObjectToGuid(dRow(connectionGrpList.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.ConnectionDetailGuid)))
+     detailGUID = Unique.Utilities.GuidHelper.ObjectToGuid(dRow(connectionGrpList.Fn(Schema.View.ConnectionGroupCrossImportDetailList.Fields.DetailGUID)))
      UpdateTermGUIDCrossImportDetail(detailGUID, newTerminalGUID)
    Next
  End Sub
@@ -614,7 +614,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
  ''' </summary>
  Private Function GetCrossTerminalOutOfInMultipleGUID(ByVal InMultiGUID As Guid) As Guid
    Dim crossPathSchema As New Schema.CrossPath
-   Dim inMultiFld As String = crossPathSchema.Fn(Schema.CrossPath.Fields.MultipleInGuid)
+   Dim inMultiFld As String = crossPathSchema.Fn(Schema.CrossPath.Fields.InMultipleGUID)
    Dim searchCrossTermPath As New Search.Item(inMultiFld, "=", InMultiGUID, DbType.Guid)
    Dim crossPathResult As DataTable = DoSelectWithoutDisplay(crossPathSchema.TableName, searchCrossTermPath, True)
    If crossPathResult.Rows.Count = 0 Then
@@ -693,7 +693,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
    connGroupGUID = New Search.Group(Search.SearchOperator.[AND])
    Dim searchTerminalGUID As New Search.Item(termConn.Fn(Schema.TerminalConnection.Fields.TerminalGuid), _
                                              "=", terminalGUID, DbType.Guid)
-   Dim searchGroupGUID As New Search.Item(termConn.Fn(Schema.TerminalConnection.Fields.GroupGuid), _
+   Dim searchGroupGUID As New Search.Item(termConn.Fn(Schema.TerminalConnection.Fields.ConnectionGroupGUID), _
                                          "=", groupGUID, DbType.Guid)
    connGroupGUID.Items.Add(searchTerminalGUID)
    connGroupGUID.Items.Add(searchGroupGUID)
@@ -710,7 +710,7 @@ Private Function GetConnectionGrpDetailList(ByVal terminalGUID As Guid, _
    Dim termConn As New Schema.TerminalConnection
    Dim guidField As String = termConn.Fn(Schema.TerminalConnection.Fields.Guid)
    Dim terminalGUIDField As String = termConn.Fn(Schema.TerminalConnection.Fields.TerminalGuid)
-   Dim groupGUIDField As String = termConn.Fn(Schema.TerminalConnection.Fields.GroupGuid)
+   Dim groupGUIDField As String = termConn.Fn(Schema.TerminalConnection.Fields.ConnectionGroupGUID)
    Dim terminalInPositionField As String = termConn.Fn(Schema.TerminalConnection.Fields.TerminalInPositionNumber)
    Dim terminalInAllCableField As String = termConn.Fn(Schema.TerminalConnection.Fields.TerminalInAllCable)
    Dim terminalOutPositionField As String = termConn.Fn(Schema.TerminalConnection.Fields.TerminalOutPositionNumber)

@@ -19,9 +19,9 @@ Public Class TerminalFrame
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Settings = New DAOBase.DAOBaseHelper("Terminal Frame", DAOBase.DAOBaseHelper.Options.None)
-        Settings.PrimarySortField = View.TerminalFrameList.Fields.Name.ToString
+        Settings.PrimarySortField = View.TerminalFrameList.Fields.Frame_Name.ToString
         Settings.SourceSchema = New Common.Schema.TerminalFrame
-        Settings.ParentGuidFieldName = View.TerminalFrameList.Fields.REF_Terminal.ToString
+        Settings.ParentGuidFieldName = View.TerminalFrameList.Fields.TerminalGUID.ToString
         Settings.Actions.SelectKey = "TerminalFrame.SELECT"
         Settings.Actions.InsertBeginKey = "TerminalFrame.INSERT.BEGIN"
         Settings.Actions.InsertKey = "TerminalFrame.INSERT"
@@ -45,7 +45,7 @@ Public Class TerminalFrame
         ' m_settings lives on the instance, so this list leaves ListKey and the parent field
         ' changed; DoList resets both before every plain list.
         m_settings.Actions.ListKey = "TerminalFrame.LIST.ByBuilding"
-        m_settings.ParentGuidFieldName = View.TerminalFrameList.Fields.REF_Building.ToString
+        m_settings.ParentGuidFieldName = View.TerminalFrameList.Fields.BuildingGUID.ToString
         MyBase.DoList(p_modelState)
     End Sub
 
@@ -54,7 +54,7 @@ Public Class TerminalFrame
     ''' </summary>
     Protected Overrides Sub DoList(p_modelState As ModelState)
         m_settings.Actions.ListKey = "TerminalFrame.LIST"
-        m_settings.ParentGuidFieldName = View.TerminalFrameList.Fields.REF_Terminal.ToString
+        m_settings.ParentGuidFieldName = View.TerminalFrameList.Fields.TerminalGUID.ToString
         MyBase.DoList(p_modelState)
     End Sub
 
@@ -91,7 +91,7 @@ Public Class TerminalType
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Settings = New DAOBase.DAOBaseHelper("Terminal Type", DAOBase.DAOBaseHelper.Options.None)
-        Settings.PrimarySortField = Common.Schema.TerminalType.Fields.Name.ToString
+        Settings.PrimarySortField = Common.Schema.TerminalType.Fields.Terminal_Type.ToString
         Settings.SourceSchema = New Common.Schema.TerminalType
         Settings.Actions.SelectKey = "TerminalType.SELECT"
         Settings.Actions.InsertBeginKey = "TerminalType.INSERT.BEGIN"
@@ -138,7 +138,7 @@ Public Class TerminalBlock
         Settings = New DAOBase.DAOBaseHelper("Terminal Frame Block", DAOBase.DAOBaseHelper.Options.None)
         Settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.REF_TerminalFrame.ToString
         Settings.PrimarySortField = View.TerminalFrameUsage.Fields.ColCode.ToString
-        Settings.SecondarySortField = View.TerminalFrameUsage.Fields.ColFirstPinNo.ToString
+        Settings.SecondarySortField = View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString
         Settings.SourceSchema = New Common.Schema.TerminalRowBlockPin
         Settings.Actions.SelectKey = "TerminalBlock.SELECT"
         Settings.Actions.InsertBeginKey = "TerminalBlock.INSERT.BEGIN"
@@ -180,7 +180,7 @@ Public Class TerminalBlock
         returnVal.Append(" ORDER BY ")
         returnVal.Append(View.TerminalFrameUsage.Fields.ColCode.ToString)
         returnVal.Append(",")
-        returnVal.Append(View.TerminalFrameUsage.Fields.ColFirstPinNo.ToString)
+        returnVal.Append(View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString)
         returnVal.Append(",")
         returnVal.Append(View.TerminalFrameUsage.Fields.LotPinNo.ToString)
         Return returnVal.ToString
@@ -202,7 +202,7 @@ Public Class TerminalBlock
 
         Dim guidField As String = View.TerminalFrameUsage.Fields.REF_TerminalFrame.ToString
         Dim rowField As String = View.TerminalFrameUsage.Fields.ColCode.ToString
-        Dim pinField As String = View.TerminalFrameUsage.Fields.ColFirstPinNo.ToString
+        Dim pinField As String = View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString
 
         Dim lotPinField As String = View.TerminalFrameUsage.Fields.LotPinNo.ToString
         Dim lotPinEndField As String = View.TerminalFrameUsage.Fields.LotEndPinNo.ToString
@@ -303,7 +303,7 @@ Public Class TerminalConnection
         Settings = New DAOBase.DAOBaseHelper(New Common.Actions.TerminalConnection, "Terminal Connection")
         Settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.REF_TerminalFrame.ToString
         Settings.PrimarySortField = View.TerminalConnectionList.Fields.REF_TerminalFrameMultiple.ToString
-        Settings.SecondarySortField = View.TerminalConnectionList.Fields.REF_Connection.ToString
+        Settings.SecondarySortField = View.TerminalConnectionList.Fields.ConnectionGUID.ToString
         Settings.SourceSchema = New Common.Schema.TerminalConnection
         Settings.Displays.InsertUpdate = "TerminalConnection.InsertUpdate"
         Settings.Displays.List = "TerminalConnection.List"
@@ -338,13 +338,13 @@ Public Class TerminalConnection
 
     Private Sub DoListByBuilding(p_modelState As ModelState)
         m_settings.Actions.ListKey = "TerminalConnection.LIST.ByBuilding"
-        m_settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.REF_Building.ToString
+        m_settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.BuildingGUID.ToString
         MyBase.DoList(p_modelState)
     End Sub
 
     Private Sub DoListByConnection(p_modelState As ModelState)
         m_settings.Actions.ListKey = "TerminalConnection.LIST.ByConnection"
-        m_settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.REF_Connection.ToString
+        m_settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.ConnectionGUID.ToString
         MyBase.DoList(p_modelState, "TerminalConnection.List.ByConnection")
     End Sub
 
@@ -367,7 +367,7 @@ Public Class TerminalConnection
         cb.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schemaCG.TableName, schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID),
                                                schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection)))
         cb.AddRawSQLText(" WHERE ")
-        cb.AddSQLExpression(schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Terminal), "=",
+        cb.AddSQLExpression(schemaTC.Fn(Common.Schema.TerminalConnection.Fields.TerminalGUID), "=",
                             terminalGuid, DbType.Guid)
         Dim ds As New DataSet
         db.FillDataset(ds, cb.BuildDbCommand, schemaCG.TableName)
@@ -449,7 +449,7 @@ Public Class TerminalConnection
         Dim schemaTerminalConnection As New Common.Schema.TerminalConnection
         Dim groupGuid As Object = ExecuteScalarByRecord(daoHelper,
                                             schemaTerminalConnection.TableName,
-                                            schemaTerminalConnection.Fn(Common.Schema.TerminalConnection.Fields.REF_Terminal),
+                                            schemaTerminalConnection.Fn(Common.Schema.TerminalConnection.Fields.TerminalGUID),
                                             trnlConnectionGuid, "GUID")
         Return CType(groupGuid, Guid)
 
@@ -482,7 +482,7 @@ Public Class TerminalConnection
         Dim startPathNo As Integer? = ConvHelper.TryInteger(dt.Rows(0).Item(TerminalConnection.StartPathNumber))
         Dim endPathNo As Integer? = ConvHelper.TryInteger(dt.Rows(0).Item(TerminalConnection.EndPathNumber))
         Dim startBindingPostNo As Integer? = ConvHelper.TryInteger(dt.Rows(0).Item(TerminalConnection.StartBindingPost))
-        Dim terminalGuid As Guid = GuidHelper.ObjectToGuid(dt.Rows(0).Item(schema.Fn(Common.Schema.TerminalConnection.Fields.REF_Terminal)))
+        Dim terminalGuid As Guid = GuidHelper.ObjectToGuid(dt.Rows(0).Item(schema.Fn(Common.Schema.TerminalConnection.Fields.TerminalGUID)))
         Dim connectionGuid As Guid = GuidHelper.ObjectToGuid(dt.Rows(0).Item(schema.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection)))
 
         ' The import values are read above because removing the columns discards them; after

@@ -372,7 +372,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.ConnectionPathGUID, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionPathGUID))
         sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.TerminalGUID, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.TerminalGUID))
         ' The view's PathOrder is what gets stored as the table's ConnectionPathNumber.
-        sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.ConnectionPathNumber, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.PathOrder))
+        sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.ConnectionPathNumber, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number))
         sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.ApparanceOrder, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ApparanceOrder))
         sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.PairOrder, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.PairOrder))
         sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.ConnSeqOrder, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnSeqOrder))
@@ -430,7 +430,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
     ''' </summary>
     Private Function TerminalAppearanceListSqlOrderBy(schMultiples As Schema.View.TerminalAppearanceList) As String
         Return " ORDER BY " & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.ApparanceOrder) & _
-        "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PathOrder) & _
+        "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.ConnSeqOrder) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PairOrder) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.RelSeqOrder) & _

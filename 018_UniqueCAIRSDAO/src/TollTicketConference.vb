@@ -28,7 +28,7 @@ Public Class TollTicketConference
     Dim retVal = New DAOBase.DAOBaseHelper(m_actionClass, "Handles Conference Toll Ticket Database processes")
     retVal.SourceSchema = New Schema.ConferenceCallTicketDetail
     ' Each detail row is tied to its parent toll ticket through TollTicketGuid.
-    retVal.ParentGuidFieldName = Schema.ConferenceCallTicketDetail.Fields.TollTicketGuid.ToString
+    retVal.ParentGuidFieldName = Schema.ConferenceCallTicketDetail.Fields.TTMainGUID.ToString
     retVal.Displays.InsertUpdate = "TollTicketConference.InsertUpdate"
     retVal.Displays.ListClass = m_actionClass.DisplayList
 

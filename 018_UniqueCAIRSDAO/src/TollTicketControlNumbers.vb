@@ -122,8 +122,8 @@ Public Class TollTicketControlNumbers
 			If intYear = 0 Then
 				intYear = Now.Year
 			End If
-			group.AddItemToSearch(New Utilities.Search.Item(tbl.Fn(tbl.Fields.ExpirationDate), "=", intMonth, DbType.Int16, , Search.SimpleSqlFunctionType.MONTH))
-			group.AddItemToSearch(New Utilities.Search.Item(tbl.Fn(tbl.Fields.ExpirationDate), "=", intYear, DbType.Int16, , Search.SimpleSqlFunctionType.YEAR))
+			group.AddItemToSearch(New Utilities.Search.Item(tbl.Fn(tbl.Fields.Date_Stamp_For_Delete_In_13_Months), "=", intMonth, DbType.Int16, , Search.SimpleSqlFunctionType.MONTH))
+			group.AddItemToSearch(New Utilities.Search.Item(tbl.Fn(tbl.Fields.Date_Stamp_For_Delete_In_13_Months), "=", intYear, DbType.Int16, , Search.SimpleSqlFunctionType.YEAR))
 		End If
 
 		Dim dt As DataTable = Me.DoSelectWithoutDisplay(tbl.TableName, group, , "ORDER BY " & tbl.Fn(tbl.Fields.ControlNumber), , , , False)
@@ -232,7 +232,7 @@ Public Class TollTicketControlNumbers
 		Dim tblTCOMain As New Schema.TCOMain
 		Dim dt As DataTable = Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.TollTicketControlNumbers())
 		Dim newRow As DataRow
-		Dim strNewControlNumber As String = AutoNumber.Data.StandardActions.GenerateNumber(AutoNumberSchema.Component.TollTicketControlNumbers)
+		Dim strNewControlNumber As String = AutoNumber.Data.StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.VIP_Toll_Ticket_Control_Number)
 		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblTCOMain.Fn(tblTCOMain.Fields.VIP_TCO), "=", True, DbType.Boolean)
 		Dim dtVIPTCO As DataTable = DoSelectWithoutDisplay(tblTCOMain.TableName, item)
 
@@ -242,7 +242,7 @@ Public Class TollTicketControlNumbers
 		newRow = dt.NewRow
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.GUID)) = Guid.NewGuid
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ControlNumber)) = strNewControlNumber
-		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ExpirationDate)) = Date.Now
+		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Date_Stamp_For_Delete_In_13_Months)) = Date.Now
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Assigned
 		If guidVIPTCO <> Guid.Empty Then
 			newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.TCOGuid)) = guidVIPTCO
@@ -506,8 +506,8 @@ Public Class TollTicketControlNumbers
 	''' </summary>
 	Private Sub Do_Create_ControlNumbersAssignedRecord(p_modelState As ModelState)
 		Dim tblCNA As New Schema.ControlNumbersAssigned
-		Dim TCNID_Guid As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(tblCNA.Fn(tblCNA.Fields.TCNID)))
-		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblCNA.Fn(tblCNA.Fields.TCNID), "=", TCNID_Guid, DbType.Guid, "")
+		Dim TCNID_Guid As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(tblCNA.Fn(tblCNA.Fields.Control_Number_Guid)))
+		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblCNA.Fn(tblCNA.Fields.Control_Number_Guid), "=", TCNID_Guid, DbType.Guid, "")
 		Dim dtCNA As DataTable = Me.DoSelectWithoutDisplay(tblCNA.TableName, item)
 		Dim TTGuid As Guid
 		Dim orgGuid As Guid = Guid.Empty
@@ -531,16 +531,16 @@ Public Class TollTicketControlNumbers
 				dr(tblCNA.Fn(tblCNA.Fields.Control_Number_Guid)) = tcnRecordGuid
 
 				If TTGuid = Guid.Empty Then
-					dr(tblCNA.Fn(tblCNA.Fields.TollTicketGuid)) = DBNull.Value
+					dr(tblCNA.Fn(tblCNA.Fields.TTMainGUID)) = DBNull.Value
 				Else
-					dr(tblCNA.Fn(tblCNA.Fields.TollTicketGuid)) = TTGuid
+					dr(tblCNA.Fn(tblCNA.Fields.TTMainGUID)) = TTGuid
 				End If
 				If orgGuid = Guid.Empty Then
-					dr(tblCNA.Fn(tblCNA.Fields.OrganizationGuid)) = DBNull.Value
+					dr(tblCNA.Fn(tblCNA.Fields.OrgGUID)) = DBNull.Value
 				Else
-					dr(tblCNA.Fn(tblCNA.Fields.OrganizationGuid)) = orgGuid
+					dr(tblCNA.Fn(tblCNA.Fields.OrgGUID)) = orgGuid
 				End If
-				dr(tblCNA.Fn(tblCNA.Fields.TCNID)) = TCNID_Guid
+				dr(tblCNA.Fn(tblCNA.Fields.Control_Number_Guid)) = TCNID_Guid
 				dtCNA.Rows.Add(dr)
 
 				Dim dsCNA As New DataSet
@@ -589,7 +589,7 @@ Public Class TollTicketControlNumbers
 		builder.AddRawSQLText(tblLog.TableName)
 
 		Dim sortList As New List(Of Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem)
-		sortList.Add(New Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem(tblLog.Fn(Schema.ControlNumberAutomaticCreationLog.Fields.Process_Start_Date), Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Desc))
+		sortList.Add(New Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem(tblLog.Fn(Schema.ControlNumberAutomaticCreationLog.Fields.Process_Start_Date), Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Descending))
 		builder.AddOrderByFromSortList(sortList)
 
 		Using cmd = builder.BuildDbCommand
@@ -707,8 +707,8 @@ Public Class TollTicketControlNumbers
 				strTCOName = CStr(dr(tbco.Fn(tbco.Fields.TCO_Name)))
 				sqlGroup = New Utilities.Search.Group(Search.SearchOperator.[AND])
 				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.GUID), "=", guidTCO, DbType.Guid))
-				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email), " IS NOT ", DBNull.Value, DbType.String))
-				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email), "<>", String.Empty, DbType.String))
+				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email_Address), " IS NOT ", DBNull.Value, DbType.String))
+				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email_Address), "<>", String.Empty, DbType.String))
 				Try
 					dtTCOSubMain = Me.DoSelectWithoutDisplay(tTCOSubMain.ViewName, sqlGroup, , , , , , True)
 				Catch ex As Exception
@@ -717,8 +717,8 @@ Public Class TollTicketControlNumbers
 				For Each drSub As DataRow In dtTCOSubMain.Rows
 					' CStr on a DBNull title or first name throws, and that call is outside any
 					' Try.
-					strName = (CStr(drSub(tTCOSubMain.Fn(tTCOSubMain.Fields.NameTitle))).Trim & " " & CStr(drSub(tTCOSubMain.Fn(tTCOSubMain.Fields.NameFirst))).Trim)
-					strToAddress = CStr(drSub(tTCOSubMain.Fn(tTCOSubMain.Fields.Email)))
+					strName = (CStr(drSub(tTCOSubMain.Fn(tTCOSubMain.Fields.Rank))).Trim & " " & CStr(drSub(tTCOSubMain.Fn(tTCOSubMain.Fields.First_Name))).Trim)
+					strToAddress = CStr(drSub(tTCOSubMain.Fn(tTCOSubMain.Fields.Email_Address)))
 
 					email.EMAIL_SUBJECT = "Toll Ticket Control Numbers"
 					strBody = "Hello " & strName & ",<br><br>"
@@ -812,12 +812,12 @@ Public Class TollTicketControlNumbers
 			Dim newRow As DataRow = dtToAddTo.NewRow()
 			newRow(tblTCN.Fn(tblTCN.Fields.GUID)) = Guid.NewGuid
 
-			Dim strNewControlNumber = AutoNumber.Data.StandardActions.GenerateNumber(AutoNumberSchema.Component.ControlNumberMain)
+			Dim strNewControlNumber = AutoNumber.Data.StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.Toll_Ticket_Control_Number)
 			newRow(tblTCN.Fn(tblTCN.Fields.ControlNumber)) = strNewControlNumber
 
 			newRow(tblTCN.Fn(tblTCN.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Available
 			newRow(tblTCN.Fn(tblTCN.Fields.TCOGuid)) = tcoGuid
-			newRow(tblTCN.Fn(tblTCN.Fields.ExpirationDate)) = DateTime.Now
+			newRow(tblTCN.Fn(tblTCN.Fields.Date_Stamp_For_Delete_In_13_Months)) = DateTime.Now
 			dtToAddTo.Rows.Add(newRow)
 		Next
 

@@ -137,7 +137,7 @@ Public Class TollTicketMain
             dd.BuildDropDown(String.Empty, schToll, Nothing, Nothing, p_modelState, Nothing, False)
         End If
 
-        If tbl.Columns.Contains(schToll.Fn(Schema.TollTicketMain.Fields.StatusCode, False)) Then
+        If tbl.Columns.Contains(schToll.Fn(Schema.TollTicketMain.Fields.Ticket_Status, False)) Then
             Dim dd As New DropDowns(dsResults, tbl, m_UserPrivs, p_modelState)
             dd.BuildDropDown(String.Empty, schToll, Nothing, Nothing, p_modelState, Nothing, False)
         End If
@@ -153,7 +153,7 @@ Public Class TollTicketMain
         Dim results = MyBase.DoSummaryList_GroupByFields(p_modelState, displayKey)
 
         Dim schToll As New Schema.TollTicketMain
-        Dim fieldStartDateTime As String = schToll.Fn(Schema.TollTicketMain.Fields.StartDateTime, False)
+        Dim fieldStartDateTime As String = schToll.Fn(Schema.TollTicketMain.Fields.Opening_Date_Time, False)
         Dim fieldEndDateTime As String = schToll.Fn(Schema.TollTicketMain.Fields.Closing_Date_Time, False)
 
         ReplaceDateTimeFieldWithDateForGroupBy(results, fieldStartDateTime)
@@ -203,7 +203,7 @@ Public Class TollTicketMain
     Protected Overrides Function DoSummaryList_SelectClauseOverrideFields(p_modelState As ModelState, groupByFields As String, displayKey As String) As String
 
         AddAsClauseToDateTimeFieldsInGroupByAsNeeded(groupByFields, Schema.TollTicketMain.Fields.Closing_Date_Time)
-        AddAsClauseToDateTimeFieldsInGroupByAsNeeded(groupByFields, Schema.TollTicketMain.Fields.StartDateTime)
+        AddAsClauseToDateTimeFieldsInGroupByAsNeeded(groupByFields, Schema.TollTicketMain.Fields.Opening_Date_Time)
         Return MyBase.DoSummaryList_SelectClauseOverrideFields(p_modelState, groupByFields, displayKey)
 
     End Function
@@ -270,13 +270,13 @@ Public Class TollTicketMain
         tblResults = MyBase.DoSelectWithoutDisplay(sch.TableName, searchItem, True)
 
         '*** Get Toll Ticket Detail Record
-        Dim tollType As Schema.TollTicketMain.Type = CType(tblResults.Rows(0).Item(sch.Fn(Schema.TollTicketMain.Fields.TollType, False)), Schema.TollTicketMain.Type)
-        Dim tollStatus As Schema.TollTicketMain.Status = CType(tblResults.Rows(0).Item(sch.Fn(Schema.TollTicketMain.Fields.StatusCode, False)), Schema.TollTicketMain.Status)
+        Dim tollType As DTO.Table.TollTicketMain.Type = CType(tblResults.Rows(0).Item(sch.Fn(Schema.TollTicketMain.Fields.Ticket_Type, False)), DTO.Table.TollTicketMain.Type)
+        Dim tollStatus As DTO.Table.TollTicketMain.Status = CType(tblResults.Rows(0).Item(sch.Fn(Schema.TollTicketMain.Fields.Ticket_Status, False)), DTO.Table.TollTicketMain.Status)
 
         Dim tblTollDetail As New DataTable
         ' Types other than Single and Conference have no detail row to remove.
         Select Case tollType
-            Case Schema.TollTicketMain.Type.Single
+            Case DTO.Table.TollTicketMain.Type.Single
 
                 Dim schTollSingle As New Schema.TollTicketDetail
                 searchItem = New Item(schTollSingle.Fn(Schema.TollTicketDetail.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
@@ -291,7 +291,7 @@ Public Class TollTicketMain
                     actTollSingle.DoDelete_FromOtherDAOClass(callData)
                 End If
 
-            Case Schema.TollTicketMain.Type.Conference
+            Case DTO.Table.TollTicketMain.Type.Conference
 
                 Dim schTollConference As New Schema.ConferenceCallTicketDetail
                 searchItem = New Item(schTollConference.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
@@ -346,7 +346,7 @@ Public Class TollTicketMain
         '******   If there are Control Numbers remove Assignment to Toll Ticket (If coming from Single/Conference record or the single row
         Dim schResults As New Schema.ControlNumbersAssigned
         Dim tblControlAssignment As DataTable = Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.ControlNumbersAssigned)
-        searchItem = New Item(schResults.Fn(Schema.ControlNumbersAssigned.Fields.ToTollTicketMainGuid, False), "=", mainGuid, DbType.Guid)
+        searchItem = New Item(schResults.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
         Dim actControlTicket As New ControlNumbersAssigned
         tblControlAssignment = actControlTicket.DoSelectWithoutDisplay(schResults.TableName, searchItem, True)
 
@@ -457,7 +457,7 @@ Public Class TollTicketMain
         tableHelper.SetCurrentRowToFirstRow(True)
 
         Using daoAssigned As New DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.ControlNumbersAssigned.DTOBasic)
-            daoAssigned.SearchGuidFieldName = Schema.ControlNumbersAssigned.Fields.ToTollTicketMainGuid.ToString
+            daoAssigned.SearchGuidFieldName = Schema.ControlNumbersAssigned.Fields.TTMainGUID.ToString
             Dim dtoRecord As DTO.Table.ControlNumbersAssigned.DTOBasic = daoAssigned.TryLoadFirst(tableHelper.Values.GUID)
             If dtoRecord IsNot Nothing Then
 

@@ -243,7 +243,7 @@ Public Class TollTicketsCallRecordsUpdate
     Private Function GetClosingTimeFromTTMain(ByVal TTMainGUID As Guid) As DateTime
         Dim objTTMain As New Schema.TollTicketMain
         With objTTMain
-            Dim Item As New Search.Item(.Fn(Schema.TollTicketMain.Fields.PKID, False), "=", TTMainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+            Dim Item As New Search.Item(.Fn(Schema.TollTicketMain.Fields.GUID, False), "=", TTMainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
             Dim dtTTMain As DataTable = DoSelectWithoutDisplay(.TableName, Item, True, Nothing, 0, "*", Nothing, False)
             Dim drTTMain As DataRow = dtTTMain.Rows(0)
             ' The main ticket's ReceivedDate serves as the close time. ToUniversalTime treats a
@@ -310,17 +310,17 @@ Public Class TollTicketsCallRecordsUpdate
                 '       as other parties, don't charge for these because it is free, or they have already paid for this extension. 
                 If TTDetailGUID <> Guid.Empty Then
                     With objConfTT
-                        item = New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                        item = New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                         dtDetailTT = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
                         If dtDetailTT Is Nothing OrElse dtDetailTT.Rows.Count = 0 Then Continue For
                         'get the main gUID GUID for billing
                         Dim MainGUID As Guid = GuidHelper.ObjectToGuid(dtDetailTT.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False)))
                         If MainGUID = Guid.Empty Then Continue For
                         Dim objMain As New Schema.TollTicketMain
-                        item = New Search.Item(objMain.Fn(Schema.TollTicketMain.Fields.PKID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                        item = New Search.Item(objMain.Fn(Schema.TollTicketMain.Fields.GUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                         Dim oTTMain As DataTable = DoSelectWithoutDisplay(objMain.TableName, item, True, Nothing, 0, "*", Nothing, False)
                         ' Rows(0) throws when no main ticket row has this key.
-                        Dim tollTicketstatus As Schema.TollTicketMain.Status = oTTMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Status, False))
+                        Dim tollTicketstatus As DTO.Table.TollTicketMain.Status = oTTMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Ticket_Status, False))
                         Dim TTstartDate As DateTime = oTTMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.ReceivedDate, False))
 
                         'Notes to ponder:
@@ -337,7 +337,7 @@ Public Class TollTicketsCallRecordsUpdate
                         'conference call start time (the participant's start time) 
                         'Get a tco guid for each participant; each participant is assigned a tco number.
                         'Replace billing entity in detail record with tco and other stuff.
-                        If tollTicketstatus = Schema.TollTicketMain.Status.Completed Then
+                        If tollTicketstatus = DTO.Table.TollTicketMain.Status.Completed Then
                             item = New Search.Item(objTCO.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                             Dim dtITCO As DataTable = DoSelectWithoutDisplay(objTCO.TableName, item, True, Nothing, 0, "*", Nothing, False)
                             ' Unlike the regular path, a missing control number row throws here
@@ -647,7 +647,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim objConfTT As New Schema.ConferenceCallTicketDetail
         Dim objTCO As New Schema.ControlNumbersAssigned
         Dim objBAC As New Schema.ControlNumberBillingAssoc
-        Dim confCallGUID As Guid = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False)))
+        Dim confCallGUID As Guid = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False)))
         Dim phoneNumber As String = IsItDBNull.GetString(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.OperatorStationNumber, False)), False)
         Dim detailUTCConnect As Date = IsItDBNull.GetDate(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.UTCConnectTime, False)))
         Dim strConnectTimeCnfPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, False)
@@ -674,7 +674,7 @@ Public Class TollTicketsCallRecordsUpdate
             '       organization for the entire time.  However, if the operator is able to add another caller in the same time
             '       as other parties, don't charge for these because it is free, or they have already paid for this extension. 
             With objConfTT
-                Dim item As New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                Dim item As New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                 Dim dtDetailTT As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
                 Dim MainGUID As Guid = GuidHelper.ObjectToGuid(dtDetailTT.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False)))
                 Dim closeDateTime0 As DateTime = GetClosingTimeFromTTMain(MainGUID)
@@ -784,7 +784,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim ansDS As DataSet
         Dim cmdHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim DAOCmdBuilder As New DAOHelper.DAOCommandBuilder(cmdHelper)
-        If drConfTTDetail IsNot Nothing Then confCallGUID = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False)))
+        If drConfTTDetail IsNot Nothing Then confCallGUID = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False)))
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.SELECT)
         DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, True))
         DAOCmdBuilder.AddCommaToSQLText()
@@ -852,7 +852,7 @@ Public Class TollTicketsCallRecordsUpdate
             'process conference call ticket detail
             If ConfPartCallTT_PKID <> Guid.Empty Then
                 With objConfDetail
-                    Dim item = New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", ConfPartCallTT_PKID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                    Dim item = New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False), "=", ConfPartCallTT_PKID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                     Dim dtUpdate As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
                     dtUpdate.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.CallRecordGUID, False)) = CallRecordGUID
                     DoUpdateWithoutDisplay(dtUpdate, Nothing)
@@ -863,7 +863,7 @@ Public Class TollTicketsCallRecordsUpdate
     End Sub
     Private Sub UpdateConfCallTicketDetailStatus(ByVal dtCommonDetail As DataTable, ByVal confDetailGuid As Guid)
         Dim objTTConf As New Schema.ConferenceCallTicketDetail
-        Dim CRUpdateStatus As CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus = CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.NotSet
+        Dim CRUpdateStatus As DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus = DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.Waiting
         Dim foundAllCallRecords As Boolean = True
         Dim foundFirstCallRecord As Boolean = False
         'If not all participants of a conference call are found, then at least mark any toll tickets
@@ -879,11 +879,11 @@ Public Class TollTicketsCallRecordsUpdate
 
         If foundAllCallRecords Then
             'all conf call participants and conf detail processed into call record
-            CRUpdateStatus = CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.UpdateComplete
+            CRUpdateStatus = DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.Complete
         ElseIf foundFirstCallRecord Then
-            CRUpdateStatus = CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.PartialUpdate
+            CRUpdateStatus = DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.Incomplete
         End If
-        Dim item As New Search.Item(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", confDetailGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+        Dim item As New Search.Item(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False), "=", confDetailGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
         Dim dt As DataTable = DoSelectWithoutDisplay(objTTConf.TableName, item, True, Nothing, 0, "*", Nothing, False)
         If dt.Rows.Count > 0 Then
             dt.Rows(0)(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.Participants_Call_Record_Status, False)) = CRUpdateStatus
@@ -892,14 +892,14 @@ Public Class TollTicketsCallRecordsUpdate
     End Sub
     Private Sub UpdateConfCallTicketDetailStatus(ByVal callRecordGuid As Guid, ByVal confDetailGuid As Guid)
         Dim objTTConf As New Schema.ConferenceCallTicketDetail
-        Dim CRUpdateStatus As CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus = CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.NotSet
+        Dim CRUpdateStatus As DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus = DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.Waiting
 
         If callRecordGuid = Guid.Empty Then
-            CRUpdateStatus = CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.UpdateComplete
+            CRUpdateStatus = DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.Complete
         Else
-            CRUpdateStatus = CAIRS.Common.Schema.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.PartialUpdate
+            CRUpdateStatus = DTO.Table.TollTicketsCallRecordsUpdate.CallRecordUpdatedStatus.Incomplete
         End If
-        Dim item As New Search.Item(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.PKID, False), "=", confDetailGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+        Dim item As New Search.Item(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False), "=", confDetailGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
         Dim dt As DataTable = DoSelectWithoutDisplay(objTTConf.TableName, item, True, Nothing, 0, "*", Nothing, False)
         If dt.Rows.Count > 0 Then
             dt.Rows(0)(objTTConf.Fn(Schema.ConferenceCallTicketDetail.Fields.Participants_Call_Record_Status, False)) = CRUpdateStatus
@@ -946,18 +946,18 @@ Public Class TollTicketsCallRecordsUpdate
         Dim dtCallTicketMain As DataTable
         Dim dtReturn As DataTable = dtDetail.Clone
         Dim mainGuid As Guid = Guid.Empty
-        Dim tollTicketstatus As Schema.TollTicketMain.Status
+        Dim tollTicketstatus As DTO.Table.TollTicketMain.Status
         Dim item As Search.Item
 
         For Each drDetail As DataRow In dtDetail.Rows
             mainGuid = GuidHelper.ObjectToGuid(drDetail(objDetail.Fn(Schema.TollTicketDetail.Fields.TTMainGUID, False)))
-            item = New Search.Item(objMain.Fn(Schema.TollTicketMain.Fields.PKID, False), "=", mainGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+            item = New Search.Item(objMain.Fn(Schema.TollTicketMain.Fields.GUID, False), "=", mainGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
             dtCallTicketMain = DoSelectWithoutDisplay(objMain.TableName, item, True, Nothing, 0, "*", Nothing, False)
             ' Rows whose main ticket is missing or not Completed are dropped. Copying ItemArray
             ' into the clone keeps the caller's column layout.
             If dtCallTicketMain.Rows.Count > 0 Then
-                tollTicketstatus = dtCallTicketMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Status, False))
-                If tollTicketstatus = Schema.TollTicketMain.Status.Completed Then
+                tollTicketstatus = dtCallTicketMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Ticket_Status, False))
+                If tollTicketstatus = DTO.Table.TollTicketMain.Status.Completed Then
                     dtReturn.Rows.Add(drDetail.ItemArray)
                 End If
             End If

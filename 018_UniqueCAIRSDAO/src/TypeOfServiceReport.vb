@@ -92,7 +92,7 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(" as " & ColumnNames.Charge.ToString & ",")
             c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedTypeOfService) & " AS " & ColumnNames.Type_Of_Service.ToString & ",")
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.Description) & " AS " & ColumnNames.TSDesc.ToString & ",")
-            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate) & " AS " & ColumnNames.Billing_End_Date.ToString)
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.Bill_From_Date) & " AS " & ColumnNames.Billing_End_Date.ToString)
             c.AddRawSQLText(" FROM " & esa.ViewName)
             c.AddRawSQLText(" INNER JOIN " & bh.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.GUID) & " = " & esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedBilledHistoryGUID))
             c.AddRawSQLText(" INNER JOIN " & ba.TableName & " ON " & ba.Fn(Schema.BillingAccount.Fields.GUID) & " = " & bh.Fn(Schema.BilledHistory.Fields.BillingAccountGUID))
@@ -106,7 +106,7 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedTypeOfService) + ",")
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.Description) + ",")
             c.AddRawSQLText(esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.EquipmentServiceAssignedNote) & ",")
-            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate))
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.Bill_From_Date))
 
             c.AddRawSQLText(" UNION ")
 
@@ -114,11 +114,11 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.Account_Number) & ",")
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.GUID) & " as " & ColumnNames.BillingAccountGUID.ToString & ",")
             c.AddRawSQLText(callRecords.Fn(Common.Schema.View.CallRecordList.Fields.BilledHistoryGUID) & " as " & ColumnNames.BilledHistoryGUID.ToString & ",")
-            c.AddRawSQLText("SUM(" + callRecords.Fn(Common.Schema.View.CallRecordList.Fields.CallRecordCharge, False) + ")")
+            c.AddRawSQLText("SUM(" + callRecords.Fn(Common.Schema.View.CallRecordList.Fields.Cost, False) + ")")
             c.AddRawSQLText(" as " & ColumnNames.Charge.ToString & ",")
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.GUID) & " AS " & ColumnNames.Type_Of_Service.ToString & ",")
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.Description) & " AS " & ColumnNames.TSDesc.ToString & ",")
-            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate) & " AS " & ColumnNames.Billing_End_Date.ToString)
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.Bill_From_Date) & " AS " & ColumnNames.Billing_End_Date.ToString)
             c.AddRawSQLText(" FROM " & callRecords.ViewName)
             c.AddRawSQLText(" INNER JOIN " & bh.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.GUID) & " = " & callRecords.Fn(Common.Schema.View.CallRecordList.Fields.BilledHistoryGUID))
             c.AddRawSQLText(" INNER JOIN " & ba.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.BillingAccountGUID) & " = " & ba.Fn(Schema.BillingAccount.Fields.GUID))
@@ -132,7 +132,7 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.GUID) & ",")
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.Description) & ",")
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.GUID) & ",")
-            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.BillingStartDate))
+            c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.Bill_From_Date))
             c.AddRawSQLText(") t ")
             c.AddRawSQLText(" GROUP BY ")
             c.AddRawSQLText("t." & ColumnNames.BilledHistoryGUID.ToString & ",")
@@ -150,11 +150,11 @@ Public Class TypeOfServiceReport
 #End Region
 
     Private Sub SetExtendedColumnProperties(ByVal table As DataTable)
-        Common.Display.Properties.ColumnVisible(table.Columns(ColumnNames.BilledHistoryGUID.ToString), True, False)
-        Common.Display.Properties.ColumnVisible(table.Columns(ColumnNames.BillingAccountGUID.ToString), True, False)
+        Common.Display.Properties.ColumnVisible(table.Columns(ColumnNames.BilledHistoryGUID.ToString), True) = False
+        Common.Display.Properties.ColumnVisible(table.Columns(ColumnNames.BillingAccountGUID.ToString), True) = False
 
-        Common.Display.Properties.ColumnDataFormat(table.Columns(ColumnNames.Charge.ToString), DataFormat.Currency)
-        Common.Display.Properties.ColumnDataFormat(table.Columns(ColumnNames.Billing_End_Date.ToString), DataFormat.DateOnly)
+        Common.Display.Properties.ColumnDataFormat(table.Columns(ColumnNames.Charge.ToString)) = DataFormat.Currency
+        Common.Display.Properties.ColumnDataFormat(table.Columns(ColumnNames.Billing_End_Date.ToString)) = DataFormat.DateOnly
 
         For Each col As DataColumn In table.Columns
             col.Caption = col.ColumnName.Replace("_", " ")

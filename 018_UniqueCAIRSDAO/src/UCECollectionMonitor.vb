@@ -74,7 +74,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 
 					' Both window ends are inclusive.
 					If curTime >= startTime AndAlso curTime <= endTime Then
-						Dim interval As Integer = monitorDR(schema.Fn(Common.Schema.UCECollectionMonitor.Fields.MonitorInterval))
+						Dim interval As Integer = monitorDR(schema.Fn(Common.Schema.UCECollectionMonitor.Fields.Minutes_Frequency))
 						Dim lastPing As DateTime
 						' A null DateLastError leaves lastPing at DateTime.MinValue, so the
 						' difference exceeds any interval and an event is raised.
@@ -99,7 +99,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 							With newRow
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.GUID)) = System.Guid.NewGuid
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message)) = "Call has not been collected within time constraints"
-								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.EventTime)) = System.DateTime.Now()
+								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message_Date_Time)) = System.DateTime.Now()
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message_Type)) =
 								  Unique.CAIRS.Common.Schema.UCEEvent.EventType.Error
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.UCEStateGUID)) =

@@ -82,7 +82,7 @@ Public Class UCEState
 
       Dim tModelState As New ModelState("UCEEvent.LIST")
       ' Restricts the event list to this UCE, keyed by the eventUceFK field name.
-      tModelState.HashTable.Add(tEvent.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False), t_DataRow(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)))
+      tModelState.HashTable.Add(tEvent.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False), t_DataRow(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)))
       tDao.ProcessRequest(tModelState, m_UserPrivs)
 
       ' Starts True, so a UCE with no events at all is also removed.
@@ -141,8 +141,8 @@ Public Class UCEState
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.GUID, False)) = Guid.NewGuid
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = "UCE has been unresponsive for longer than 15 minutes"
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Date_Time, False)) = Date.Now
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)) = CAIRS.Common.Schema.UCEEvent.EventType.CommunicationsFailure
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False))
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)) = CAIRS.Common.Schema.UCEEvent.EventType.Error_Encountered
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False))
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventLevel, False)) = False
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = String.Empty
           End With
@@ -187,8 +187,8 @@ Public Class UCEState
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.GUID, False)) = Guid.NewGuid
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = "UCE has been discovered after previously being reported as not responding"
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Date_Time, False)) = Date.Now
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)) = CAIRS.Common.Schema.UCEEvent.EventType.CommunicationsFix
-            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False))
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message_Type, False)) = CAIRS.Common.Schema.UCEEvent.EventType.Error_Corrected
+            .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.SwitchGUID, False)) = t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False))
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.eventLevel, False)) = True
             .Item(t_eventSchema.Fn(CAIRS.Common.Schema.UCEEvent.Fields.Message, False)) = " "
           End With
@@ -228,8 +228,8 @@ Public Class UCEState
             ' directly.
             builder.AddRawSQLText(String.Format("update {0} set {1} = ", t_Schema.TableName, t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)))
             builder.AddSQLParameter(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), DbType.Byte)
-            builder.AddRawSQLText(String.Format(" where {0} = ", t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)))
-            builder.AddSQLParameter(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False), t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.uceState, False)), DbType.Guid)
+            builder.AddRawSQLText(String.Format(" where {0} = ", t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)))
+            builder.AddSQLParameter(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), t_DataRow(t_Schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), DbType.Guid)
 
             Using t_DbCommand As DbCommand = builder.BuildDbCommand(True)
               t_dao.DB.ExecuteNonQuery(t_DbCommand)

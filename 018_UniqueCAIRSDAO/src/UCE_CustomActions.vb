@@ -1566,7 +1566,7 @@ Public Class UCE_CustomActions
                 End With
             End Sub
 
-            Public ReadOnly Property SchRateGroups() As UCE_RateGroups
+            Public ReadOnly Property SchRateGroups() As Common.Schema.UCE_RateGroups
                 Get
                     Return m_schRateGroups
                 End Get
@@ -1628,7 +1628,7 @@ Public Class UCE_CustomActions
                 End With
             End Sub
 
-            Public ReadOnly Property SchRateTypes() As UCE_RateTypes
+            Public ReadOnly Property SchRateTypes() As Common.Schema.UCE_RateTypes
                 Get
                     Return m_schRateTypes
                 End Get
@@ -1764,7 +1764,7 @@ Public Class UCE_CustomActions
                 End With
             End Sub
 
-            Public ReadOnly Property SchZoneGroups() As UCE_ZoneGroups
+            Public ReadOnly Property SchZoneGroups() As Common.Schema.UCE_ZoneGroups
                 Get
                     Return m_schZoneGroups
                 End Get
@@ -2382,7 +2382,7 @@ Public Class UCE_CustomActions
                 End With
             End Sub
 
-            Public ReadOnly Property SchRateGroups() As UCE_RateGroups
+            Public ReadOnly Property SchRateGroups() As Common.Schema.UCE_RateGroups
                 Get
                     Return m_schRateGroups
                 End Get
@@ -2448,7 +2448,7 @@ Public Class UCE_CustomActions
                 End With
             End Sub
 
-            Public ReadOnly Property SchRateGroups() As UCE_RateTypes
+            Public ReadOnly Property SchRateGroups() As Common.Schema.UCE_RateTypes
                 Get
                     Return m_schRateTypes
                 End Get
@@ -2641,7 +2641,7 @@ Public Class UCE_CustomActions
                 End With
             End Sub
 
-            Public ReadOnly Property SchRateGroups() As UCE_ZoneGroups
+            Public ReadOnly Property SchRateGroups() As Common.Schema.UCE_ZoneGroups
                 Get
                     Return m_schZoneGroups
                 End Get

@@ -29,7 +29,7 @@ Public Class UserActivityLog
         Dim SL As New DAOBase.DAOBaseHelper(New Unique.CAIRS.Common.Actions.UserActivityLog(), "Activity Log")
         With SL
             ' Entries are listed newest first.
-            .PrimarySortField = Unique.CAIRS.Common.Schema.UserActivityLog.Fields.Insert_DT.ToString() & " DESC"
+            .PrimarySortField = Unique.CAIRS.Common.Schema.UserActivityLog.Fields.Activity_Date.ToString() & " DESC"
             .Displays.List = "UserActivityLog.List"
             .Displays.InsertUpdate = "UserActivityLog.InsertUpdate"
         End With
@@ -45,7 +45,7 @@ Public Class UserActivityLog
             Dim ds As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
             If ds IsNot Nothing AndAlso ds.Tables.Count > 0 Then
                 ' Insert_DT is displayed as a localized string rather than a raw date value.
-                Display.Properties.ColumnDataFormat(ds.Tables(0).Columns(Schema.UserActivityLog.Fields.Insert_DT.ToString())) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.LocalizedString
+                Display.Properties.ColumnDataFormat(ds.Tables(0).Columns(Schema.UserActivityLog.Fields.Activity_Date.ToString())) = Unique.CoreBase.Binding.ADONet.Properties.DataFormat.LocalizedString
             End If
         End If
     End Sub
@@ -447,7 +447,7 @@ Public Class UserActivityLog
             ' Only entries inserted strictly before now minus p_days days are archived. For
             ' example, with p_days 30, an entry inserted 31 days ago qualifies and one inserted 29
             ' days ago does not.
-            If CDate(row(LogTable.Fn(Schema.UserActivityLog.Fields.Insert_DT))) < Now.AddDays(-p_days) Then
+            If CDate(row(LogTable.Fn(Schema.UserActivityLog.Fields.Activity_Date))) < Now.AddDays(-p_days) Then
                 Dim row1 As DataRow
                 row1 = newLogTable.NewRow
                 For Each col As DataColumn In newLogTable.Columns
@@ -541,7 +541,7 @@ Public Class UserActivityLog
 
             ' Unknown setting names are ignored. Numeric values go through CInt, so a non-numeric
             ' value throws.
-            Select Case dr(SysSettng.Fn(Schema.SystemSettings.Fields.Name)).ToString()
+            Select Case dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Name)).ToString()
 
                 Case "Activity_Log_Directory_Path"
                     m_LogPath = dr(SysSettng.Fn(Schema.SystemSettings.Fields.Value)).ToString()

@@ -33,7 +33,7 @@ Public Class UserCertificate
 		Dim userGuid As Guid = GetDeletedUserGuidFromModel(p_ModelState)
 		Dim userName As String = GetUserName(userGuid, p_ModelState)
 
-		Using cnMgr As CoreBase.Root.DAOCore.IConnectionManager = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralConnectionManager(DAOCore.ConnectionInitializationBehavior.BeginTransaction, Nothing)
+		Using cnMgr As CoreBase.Root.DAOCore.IConnectionManager = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralConnectionManager(CoreBase.Root.DAOCore.ConnectionInitializationBehavior.BeginTransaction, Nothing)
 			' Site links, organization links and settings rows go before the certificate row
 			' they point to.
 			Using cmd As New CoreBase.Root.DAOCore.DAODataCommand.StandardDeleteByRelatedGuid(Of DTO.Table.UserSiteAssociation.DTOBasic)(cnMgr, Nothing)

@@ -150,7 +150,7 @@ Public Class VendorInvoice
         Else
             Dim _guid As Guid = LoadDefaultAccountForCalls()
             Dim _displayList As New Display.Keys.BillingPeriod.DisplayListDynamicBillingBilledCallChargesSummary
-            Dim _fieldName As String = _displayList.SchemaRef.Fn(View.DynamicBillingBilledCallChargesSummary.Fields.CustomerAccountGUID, False)
+            Dim _fieldName As String = _displayList.SchemaRef.Fn(View.DynamicBillingBilledCallChargesSummary.Fields.BillingAccountGUID, False)
             ' The outer group is OR-joined. It holds a null-ChargeGroupKey test, an AND group
             ' on the account field, and the caller's own search group when one exists.
             Dim _generatedGroup As New Group(SearchOperator.[OR])

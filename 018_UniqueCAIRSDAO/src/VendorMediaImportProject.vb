@@ -34,7 +34,7 @@ Public Class VendorMediaImportProject
   Dim fldCallGrpGUID As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.VendorMediaImportProjectGroupGuid)
   Dim schBillItemAssigned As New View.EquipmentServiceItemAssignedList
   Dim fldBASPrjGUID As String = schBillItemAssigned.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGuid)
-  Dim fldBASGrpGUID As String = schBillItemAssigned.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGroupGuid)
+  Dim fldBASGrpGUID As String = schBillItemAssigned.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjGroupGUID)
 
   Public Sub New()
     MyBase.New(Settings())
@@ -373,8 +373,8 @@ Public Class VendorMediaImportProject
   ''' </summary>
   Private Sub Update_AllProjectFileStatus(ByVal p_prjGUID As Guid)
     Dim schVMPF As New View.VendorMediaImportProjectFileList
-    Dim fldprjGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportProjectGuid)
-    Dim fldFileGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportProjectFileGuid)
+    Dim fldprjGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.ProjectGUID)
+    Dim fldFileGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.FileGUID)
     Dim s As New Unique.Utilities.Search.Item(fldprjGUID, "=", p_prjGUID, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None)
     Dim dt As DataTable = Me.DoSelectWithoutDisplay(schVMPF.ViewName, s, True)
     For Each r As DataRow In dt.Rows
@@ -387,8 +387,8 @@ Public Class VendorMediaImportProject
   ''' </summary>
   Private Sub Update_AllGroup_FileStatus(ByVal p_grpGUID As Guid)
     Dim schVMPF As New View.VendorMediaImportProjectFileList
-    Dim fldGrpGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportProjectGroupGuid)
-    Dim fldFileGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportProjectFileGuid)
+    Dim fldGrpGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.GroupGUID)
+    Dim fldFileGUID As String = schVMPF.Fn(View.VendorMediaImportProjectFileList.Fields.FileGUID)
     Dim s As New Unique.Utilities.Search.Item(fldGrpGUID, "=", p_grpGUID, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None)
     Dim dt As DataTable = Me.DoSelectWithoutDisplay(schVMPF.ViewName, s, True)
 

@@ -89,7 +89,7 @@ Public Class VendorMediaImportProjectFile
         Dim countInBilledAssignment As Integer
         Dim countInCallRecord As Integer
         With New Schema.View.EquipmentServiceItemAssignedList
-            Dim fldOrigImpFileCallRecordGUID As String = .Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaProjectFileGUID)
+            Dim fldOrigImpFileCallRecordGUID As String = .Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID)
             Dim srchFile As New Group(SearchOperator.[AND])
             srchFile.AddItemToSearch(New Item(fldOrigImpFileCallRecordGUID, "=", fileGUID, DbType.Guid))
             countInCallRecord = CInt(ExecuteScalarBySearch(New DAOHelper(), .ViewName, "COUNT(*)", srchFile, False, True))
@@ -118,9 +118,9 @@ Public Class VendorMediaImportProjectFile
     'This is a peer of the VendorMediaImportProjectFile
     Private schTmpList As New View.VendorMediaImportTemplateList
     Private fldTmpListGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.VendorMediaImportTemplateGUID)
-    Private fldTmpListOrder As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Order)
-    Private fldTmpListExclude As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Exclude)
-    Private fldTmpColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.ColumnIndex)
+    Private fldTmpListOrder As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Order_Of_Execution)
+    Private fldTmpListExclude As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Exclude_Matches)
+    Private fldTmpColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Import_Column_Index)
     Private fldTmpSrchType As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Search_Type)
     Private fldTmpValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Value)
     Private fldTmpEndValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.End_Value)
@@ -264,7 +264,7 @@ Public Class VendorMediaImportProjectFile
         ' then it is possible for the Media Import manager to resync again to change the imported process type to SchedulePreReq and collapse the current schedule type.  
         Dim prjGUID As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("ProjectGUID"))
         With New View.VendorMediaImportProjectFileList
-            Dim fldPrjGUID As String = .Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportProjectGuid)
+            Dim fldPrjGUID As String = .Fn(View.VendorMediaImportProjectFileList.Fields.ProjectGUID)
             Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportGUID)
             Dim Retry_File As Guid
             Using dbHelper As New DAOHelper
@@ -428,7 +428,7 @@ Public Class VendorMediaImportProjectFile
 
         With New View.VendorMediaImportProjectFileRawDataList()
             Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
-            Dim fldprjGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportProjectGuid)
+            Dim fldprjGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.ProjectGUID)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select " & fldRowData)
             builder.AddRawSQLText(" FROM " & .ViewName)
@@ -461,7 +461,7 @@ Public Class VendorMediaImportProjectFile
 
         With New View.VendorMediaImportProjectFileRawDataList
             Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
-            Dim fldprjGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportProjectGuid)
+            Dim fldprjGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.ProjectGUID)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select Count(*)")
             builder.AddRawSQLText(" FROM " & .ViewName)
@@ -667,16 +667,16 @@ Public Class VendorMediaImportProjectFile
                     Return (CDbl(p_element) > CDbl(p_value))
                 Case Utilities.Search.SearchTypes.SearchType.IsLessThan
                     Return CDbl(p_element) < CDbl(p_value)
-                Case Utilities.Search.SearchTypes.SearchType.IsNull
+                Case Utilities.Search.SearchTypes.SearchType.Is_Empty
                     Return p_element.Equals(String.Empty)
-                Case Utilities.Search.SearchTypes.SearchType.Range
+                Case Utilities.Search.SearchTypes.SearchType.Between
                     ' The numeric Range here is exclusive at both ends: with bounds 5 and 10, an
                     ' element of 5 or 10 is not excluded. A value that will not convert to Double
                     ' lands in the Catch and returns False, so the row is kept.
                     Return (CDbl(p_element) > CDbl(p_value)) And (CDbl(p_element) < CDbl(p_endVal))
                 Case Utilities.Search.SearchTypes.SearchType.Not_Contains
                     Return Not p_element.Contains(p_value)
-                Case Utilities.Search.SearchTypes.SearchType.IsNotEqualTo
+                Case Utilities.Search.SearchTypes.SearchType.Not_Equal
                     Return Not p_element.Equals(p_value)
             End Select
         Catch ex As Exception
@@ -700,7 +700,7 @@ Public Class VendorMediaImportProjectFile
                 searchType = CType(CByte(row(fldTmpSrchType)), Utilities.Search.SearchTypes.SearchType)
                 value = CStr(row(fldTmpValue))
 
-                If searchType = Utilities.Search.SearchTypes.SearchType.Range Then
+                If searchType = Utilities.Search.SearchTypes.SearchType.Between Then
                     endVal = row(fldTmpEndValue).ToString
                     If Does_Exclude_Match(element, searchType, value, endVal) Then Return True
                 Else
@@ -780,7 +780,7 @@ Public Class VendorMediaImportProjectFile
         Select Case p_srchType
             Case Utilities.Search.SearchTypes.SearchType.Begins_With
                 Return p_newValue.StartsWith(p_sValue)
-            Case Utilities.Search.SearchTypes.SearchType.Range
+            Case Utilities.Search.SearchTypes.SearchType.Between
                 ' These comparisons are on strings, not numbers. Range is inclusive at both ends,
                 ' and "10" > "9" is False because text compares character by character.
                 Return (p_sValue <= p_newValue) AndAlso Not (p_newValue > p_eValue)
@@ -792,11 +792,11 @@ Public Class VendorMediaImportProjectFile
                 Return p_newValue > p_sValue
             Case Utilities.Search.SearchTypes.SearchType.IsLessThan
                 Return p_newValue < p_sValue
-            Case Utilities.Search.SearchTypes.SearchType.IsNull
+            Case Utilities.Search.SearchTypes.SearchType.Is_Empty
                 Return p_newValue.Equals(String.Empty)
             Case Utilities.Search.SearchTypes.SearchType.Not_Contains
                 Return Not p_newValue.Contains(p_sValue)
-            Case Utilities.Search.SearchTypes.SearchType.IsNotEqualTo
+            Case Utilities.Search.SearchTypes.SearchType.Not_Equal
                 Return Not p_newValue.Equals(p_sValue)
             Case Else
                 Return False
@@ -1806,8 +1806,8 @@ Public Class VendorMediaImportProjectFile
         Dim fldOneTimeCost As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.Adjusted_One_Time_Cost)
         Dim fldNbrOfUnits As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.NumberOfUnits)
         Dim fldImpPrjGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGUID)
-        Dim fldImpPrjGrpGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGroupGUID)
-        Dim fldImpPrjFileGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaProjectFileGUID)
+        Dim fldImpPrjGrpGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjGroupGUID)
+        Dim fldImpPrjFileGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID)
         Dim fldIsPriced As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.IsPriced)
 
         Dim installDate As DateTime = m_lastDefaultInstallDate
@@ -2179,7 +2179,7 @@ Public Class VendorMediaImportProjectFile
                 p_modelstate.HashTable.Add("IsImported", True)
                 ' check if imported file getting billed by directory NBR
                 Dim tblAssignItem As New Schema.View.EquipmentServiceItemAssignedList
-                Dim fldImpPrjFileGUID As String = tblAssignItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaProjectFileGUID)
+                Dim fldImpPrjFileGUID As String = tblAssignItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID)
                 Dim fldOriginalImpFileGUID As String = tblAssignItem.FnAdditional(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.OriginalImportVendorMediaFileGUID)
                 Dim dbHelper As New DAOHelper
                 Dim cConn As System.Data.Common.DbConnection = dbHelper.DB.CreateConnection
@@ -2254,7 +2254,7 @@ Public Class VendorMediaImportProjectFile
         Dim tableName As String
 
         With New Schema.EquipmentServiceAssignedItem
-            fldVendorMediaProjectFileGUID = .Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaProjectFileGUID)
+            fldVendorMediaProjectFileGUID = .Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID)
 
             tableName = .TableName
         End With

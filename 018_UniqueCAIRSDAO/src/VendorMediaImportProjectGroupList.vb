@@ -44,7 +44,7 @@ Public Class VendorMediaImportProjectGroupList
       ' Only the first row of the submitted table is read. An empty table throws here.
       Dim p_vmigDataRows As DataRow = p_vmigDataTable.Rows.Item(0)
 
-      Dim p_VMI_Project_GUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmigDataRows.Item(fvmgls.Fn(fvmgls.Fields.VendorMediaImportProjects_GUID, False)))
+      Dim p_VMI_Project_GUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmigDataRows.Item(fvmgls.Fn(fvmgls.Fields.ProjectGUID, False)))
 
       ' ====================  Take data FROM DATABASE ===============-
       Dim p_vmi_Project_DataTable As DataTable = DoSelectWithoutDisplay(fVendorMediaImportProject.TableName, New Utilities.Search.Item("GUID", "=", p_VMI_Project_GUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None), True, Nothing, 0, "*", Nothing, False)
@@ -52,7 +52,7 @@ Public Class VendorMediaImportProjectGroupList
       Dim p_vmi_ProjectRow As DataRow = p_vmi_Project_DataTable.Rows(0)
 
       Dim fOPrjName As String = p_vmi_ProjectRow(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.Import_Name, False)).ToString
-      Dim fNPrjName As String = p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.Vendor_Media_Import_Name, False)).ToString
+      Dim fNPrjName As String = p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.Import_Name, False)).ToString
       Dim fOPrjExchGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmi_ProjectRow(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.ExchangeRateGUID, False)))
       Dim fNPrjExchGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.ExchangeGUID, False)))
       Dim fNPrjDftInstDate As Nullable(Of Date) = Utilities.ConvHelper.TryDate(p_vmigDataRows(fvmgls.Fn(fvmgls.Fields.Default_Install_Date, False)))
@@ -100,7 +100,7 @@ Public Class VendorMediaImportProjectGroupList
       End If
 
       commandBuilder.AddWhereClause()
-      commandBuilder.AddSQLExpression(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.VendorMediaImportProjects_GUID, False), "=", prjGUID, DbType.Guid)
+      commandBuilder.AddSQLExpression(fVendorMediaImportProject.Fn(fVendorMediaImportProject.Fields.GUID, False), "=", prjGUID, DbType.Guid)
 
       Using command As Data.Common.DbCommand = commandBuilder.BuildDbCommand(True)
 
@@ -118,11 +118,11 @@ Public Class VendorMediaImportProjectGroupList
       Dim fVendorMediaImportProjectGroupList As New Common.Schema.View.VendorMediaImportProjectGroupList
       Dim fModelDataTable As DataTable = fModelDataSet.Tables(fVendorMediaImportProjectGroupList.ViewName)
 
-      Dim vmigl_VendorMediaImportProjectGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.VendorMediaImportProjects_GUID, False)
-      Dim vmigl_VendorMediaImportGroupGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.VendorMediaImportGroupGUID, False)
+      Dim vmigl_VendorMediaImportProjectGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.ProjectGUID, False)
+      Dim vmigl_VendorMediaImportGroupGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.GUID, False)
       Dim vmigl_Vendor_GUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.VendorGUID, False)
       Dim vmigl_TemplateGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.TemplateGUID, False)
-      Dim vmigl_Vendor_Media_Import_Name_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Vendor_Media_Import_Name, False)
+      Dim vmigl_Vendor_Media_Import_Name_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Import_Name, False)
       Dim vmigl_ExchangeGUID_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.ExchangeGUID, False)
       Dim vmigl_FiscalYear_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Fiscal_Year, False)
       Dim vmigl_Month_fn As String = fVendorMediaImportProjectGroupList.Fn(fVendorMediaImportProjectGroupList.Fields.Month, False)
@@ -178,7 +178,7 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddRawSQLText(todb_fn.TableName)
 
       commandBuilder.AddRawSQLText(" (")
-      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjects_GUID, False))
+      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.GUID, False))
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorGUID, False))
       commandBuilder.AddCommaToSQLText()
@@ -204,7 +204,7 @@ Public Class VendorMediaImportProjectGroupList
 
       commandBuilder.AddRawSQLText(" (")
 
-      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjects_GUID, False), prjGUID, DbType.Guid)
+      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.GUID, False), prjGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorGUID, False), vendorGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
@@ -253,9 +253,9 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddRawSQLText(todb_fn.TableName)
 
       commandBuilder.AddRawSQLText(" (")
-      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.vendormediaimportProjectGroupsGUID, False))
+      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.GUID, False))
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjectGroupList_GUID, False))
+      commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjectGUID, False))
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddRawSQLText(todb_fn.Fn(todb_fn.Fields.VendorMediaTemplateGUID, False))
       commandBuilder.AddRawSQLText(") VALUES ")
@@ -263,9 +263,9 @@ Public Class VendorMediaImportProjectGroupList
 
       commandBuilder.AddRawSQLText(" (")
 
-      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.vendormediaimportProjectGroupsGUID, False), grpGUID, DbType.Guid)
+      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.GUID, False), grpGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
-      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjectGroupList_GUID, False), projectGUID, DbType.Guid)
+      commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaImportProjectGUID, False), projectGUID, DbType.Guid)
       commandBuilder.AddCommaToSQLText()
       commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaTemplateGUID, False), templateGUID, DbType.Guid)
       commandBuilder.AddRawSQLText(")")

@@ -132,7 +132,7 @@ Public Class VendorMediaImportTemplate
       fCmdDt.AddRawSQLText("SELECT ")
 
       ' The ValueKEY and DataVALUE aliases give the drop-down its key and text columns.
-      fCmdDt.AddRawSQLText(schTemplate.Fn(schTemplate.Fields.Template_GUID, True))
+      fCmdDt.AddRawSQLText(schTemplate.Fn(schTemplate.Fields.GUID, True))
       fCmdDt.AddRawSQLText(" AS ")
       fCmdDt.AddRawSQLText("ValueKEY")
 
@@ -146,14 +146,14 @@ Public Class VendorMediaImportTemplate
       fCmdDt.AddRawSQLText(schTemplate.TableName)
 
       fCmdDt.AddRawSQLText(" WHERE ")
-      fCmdDt.AddSQLExpression(schTemplate.Fn(schTemplate.Fields.vendormediaimportVendor_GUID, True), "=", p_GUID, DbType.Guid)
+      fCmdDt.AddSQLExpression(schTemplate.Fn(schTemplate.Fields.VendorGUID, True), "=", p_GUID, DbType.Guid)
       fCmdDt.AddAndClause()
       fCmdDt.AddRawSQLText(" ( ")
       ' NULL counts as enabled, as in DoList. The parentheses keep the OR from binding to the
       ' vendor filter.
-      fCmdDt.AddSQLExpression(schTemplate.Fn(schTemplate.Fields.Template_BOOL_Disabled, True), " IS ", DBNull.Value, DbType.Boolean)
+      fCmdDt.AddSQLExpression(schTemplate.Fn(schTemplate.Fields.Disabled, True), " IS ", DBNull.Value, DbType.Boolean)
       fCmdDt.AddOrClause()
-      fCmdDt.AddSQLExpression(schTemplate.Fn(schTemplate.Fields.Template_BOOL_Disabled, True), "=", False, DbType.Boolean)
+      fCmdDt.AddSQLExpression(schTemplate.Fn(schTemplate.Fields.Disabled, True), "=", False, DbType.Boolean)
       fCmdDt.AddRawSQLText(" ) ")
 
       fcomm = fCmdDt.BuildDbCommand(True)
@@ -185,8 +185,8 @@ Public Class VendorMediaImportTemplate
 
       Dim fdbHelper As New DAOHelper(Nothing, Nothing, Nothing)
 
-      Dim strGUID As String = schTemplate.Fn(schTemplate.Fields.Template_GUID, False)
-      Dim strVALUE As String = schTemplate.Fn(schTemplate.Fields.Template_BOOL_Disabled, False)
+      Dim strGUID As String = schTemplate.Fn(schTemplate.Fields.GUID, False)
+      Dim strVALUE As String = schTemplate.Fn(schTemplate.Fields.Disabled, False)
 
       Dim cmd As New DAOHelper.DAOCommandBuilder(fdbHelper)
 
@@ -206,7 +206,7 @@ Public Class VendorMediaImportTemplate
    ''' </summary>
    Protected Overrides Sub DoList(p_modelState As Utilities.ModelState)
 
-      Dim strBool_Disabled As String = schTemplate.Fn(schTemplate.Fields.Template_BOOL_Disabled, False)
+      Dim strBool_Disabled As String = schTemplate.Fn(schTemplate.Fields.Disabled, False)
       Dim strNAME As String = schTemplate.Fn(schTemplate.Fields.Template_Name, False)
 
       Dim mainGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
@@ -241,7 +241,7 @@ Public Class VendorMediaImportTemplate
    ''' </summary>
    Private Sub Do_ListTemplateDisabled(p_modelState As Utilities.ModelState)
 
-      Dim strBool_Disabled As String = schTemplate.Fn(schTemplate.Fields.Template_BOOL_Disabled, False)
+      Dim strBool_Disabled As String = schTemplate.Fn(schTemplate.Fields.Disabled, False)
       Dim strNAME As String = schTemplate.Fn(schTemplate.Fields.Template_Name, False)
       Dim srch_FldVal As New Utilities.Search.Item(strBool_Disabled, "=", True, DbType.Boolean, "", Utilities.Search.SimpleSqlFunctionType.None)
 

@@ -190,7 +190,7 @@ Public Class VendorMediaImportTemplateColumns
         'WherClause 1 --items in this equipment (active and not active), and the item has to be available
 
         'the assigned item is needed for the availability check
-        Dim itemGuid As Guid = CType(p_modelState.HashTable(Common.Schema.EquipmentServiceAssignedItem.Fields.BillableItemGUID.ToString), Guid)
+        Dim itemGuid As Guid = CType(p_modelState.HashTable(Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID.ToString), Guid)
 
         'we need the billing type guid
         Dim billTypeValue As Object = p_modelState.HashTable(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BillableTypeGUID.ToString)
@@ -229,7 +229,7 @@ Public Class VendorMediaImportTemplateColumns
 
         'finish
         Dim ds As New DataSet
-        helper.FillDataset(ds, cmdDropdowns.BuildDbCommand(True), DropDowns.DropDownTableName(View.EquipmentServiceItemList.Fields.BillableItemGUID.ToString), True)
+        helper.FillDataset(ds, cmdDropdowns.BuildDbCommand(True), DropDowns.DropDownTableName(View.EquipmentServiceItemList.Fields.EquipmentServiceItemGUID.ToString), True)
         Dim dt As DataTable = ds.Tables(0)
 
         FillMissingDataValueField(dt, "(none)")
@@ -277,7 +277,7 @@ Public Class VendorMediaImportTemplateColumns
 
         'finish
         Dim ds As New DataSet
-        helper.FillDataset(ds, cmdDropdowns.BuildDbCommand(True), DropDowns.DropDownTableName(View.EquipmentServiceItemList.Fields.BillableItemGUID.ToString), True)
+        helper.FillDataset(ds, cmdDropdowns.BuildDbCommand(True), DropDowns.DropDownTableName(View.EquipmentServiceItemList.Fields.EquipmentServiceItemGUID.ToString), True)
         Dim dt As DataTable = ds.Tables(0)
 
         FillMissingDataValueField(dt, "(none)")
@@ -417,7 +417,7 @@ Public Class VendorMediaImportTemplateColumns
 
 
         FillMissingDataValueField(dt, "(none)")
-        GetDropdown_ForDataset_ApplyDropdown(ds, dt, Common.Schema.EquipmentServiceAssignedItem.Fields.BillableItemGUID.ToString)
+        GetDropdown_ForDataset_ApplyDropdown(ds, dt, Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID.ToString)
 
     End Sub
 

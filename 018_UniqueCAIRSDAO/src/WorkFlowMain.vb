@@ -130,7 +130,7 @@ Public Class WorkFlowMain
         If p_modelState.HashTable.Contains("GUID") Then
             wfGUID = CType(p_modelState.HashTable("GUID"), Guid)
             MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowTimeFrame.Fields.WorkFlowGUID), _
-            Unique.Utilities.Search.Item.ComparisonOperators.EqualTo, wfGUID, DbType.Guid))
+            "=", wfGUID, DbType.Guid))
         End If
 
         Dim dtH As New DisplayBuilderHelper
@@ -155,9 +155,9 @@ Public Class WorkFlowMain
             ' silently becomes time frame 0.
             TimeFrame = CType(p_modelState.HashTable(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.TimeFrame)), Byte)
             MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.WorkFlowGUID), _
-            Unique.Utilities.Search.Item.ComparisonOperators.EqualTo, wfGUID, DbType.Guid))
+            "=", wfGUID, DbType.Guid))
             MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.TimeFrame), _
-            Unique.Utilities.Search.Item.ComparisonOperators.EqualTo, TimeFrame, DbType.Byte))
+            "=", TimeFrame, DbType.Byte))
         End If
 
         Dim myDs As DataSet
@@ -190,7 +190,7 @@ Public Class WorkFlowMain
         If p_modelState.HashTable.Contains("GUID") Then
             WorkCenter = CType(p_modelState.HashTable("GUID"), Guid)
             MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.WorkCenterGUID), _
-            Unique.Utilities.Search.Item.ComparisonOperators.EqualTo, WorkCenter, DbType.Guid))
+            "=", WorkCenter, DbType.Guid))
         End If
 
         Dim myDs As DataSet
@@ -221,7 +221,7 @@ Public Class WorkFlowMain
         If p_modelState.HashTable.Contains("GUID") Then
             WorkCenter = CType(p_modelState.HashTable("GUID"), Guid)
             MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowDataFieldsView.Fields.WorkCenterGUID), _
-            Unique.Utilities.Search.Item.ComparisonOperators.EqualTo, WorkCenter, DbType.Guid))
+            "=", WorkCenter, DbType.Guid))
         End If
 
         Dim myDs As DataSet

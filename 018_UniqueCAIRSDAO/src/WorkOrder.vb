@@ -353,9 +353,9 @@ Public Class WorkOrder
 
     Private Sub sendEmailToSubscriber(ByVal p_emailAddress As String, ByVal p_statusCode As String, ByVal p_wocTable As DataTable)
         Dim workorderCompleteView As New Unique.CAIRS.Common.Schema.View.WorkOrderComplete
-        Dim FnCreateUserLastNameField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.CreateUser_LastName)
-        Dim FnCreateUserNameField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.CreateUser_FirstName)
-        Dim FnWorkOrderNoField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.Number)
+        Dim FnCreateUserLastNameField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.User_LastName)
+        Dim FnCreateUserNameField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.User_FirstName)
+        Dim FnWorkOrderNoField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.WorkOrderNumber)
         Dim FnCreateDateField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.CreateDate)
 
         ' Requires at least one row. CDate throws if CreateDate is DBNull.
@@ -563,11 +563,11 @@ Public Class WorkOrder
         ' An empty AttnMsg leaves the stored AttentionString as it is. This branch can set the
         ' field but never clears it.
         If AttnMsg <> "" Then
-            DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.AttentionString, False) & " = ")
-            DACB.AddSQLParameter(wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.AttentionString, False), AttnMsg, DbType.String)
+            DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.AttnMsg, False) & " = ")
+            DACB.AddSQLParameter(wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.AttnMsg, False), AttnMsg, DbType.String)
         End If
 
-        DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.OptionalWorkCenter, False) & " = " & IsOptional)
+        DACB.AddRawSQLText(", " & wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.Optional_Stop, False) & " = " & IsOptional)
         ' sentTO is either empty or a Guid.ToString value built in UpdateWorkCenters. An empty
         ' value writes NULL, which unassigns the user.
         If sentTO <> "" Then
@@ -598,7 +598,7 @@ Public Class WorkOrder
         DACB.AddRawSQLText("SELECT * ")
         DACB.AddRawSQLText(" FROM " & workOrderFFSchema.TableName)
         DACB.AddRawSQLText(" WHERE ")
-        DACB.AddSQLExpression(workOrderFFSchema.Fn(WorkOrderField.Fields.WorkOrderId, False), "=", workOrderGUID, DbType.Guid)
+        DACB.AddSQLExpression(workOrderFFSchema.Fn(WorkOrderField.Fields.OrderGUID, False), "=", workOrderGUID, DbType.Guid)
         DA.SelectCommand = DACB.BuildDbCommand(True)
         DA.SelectCommand.Connection = dbConnection
         DA.Fill(dt)
@@ -729,7 +729,7 @@ Public Class WorkOrder
         gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
         ' Entries logged by the System source are excluded from the history, and the newest
         ' entries are listed first.
-        gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.LogSource.ToString, "<>", Common.Schema.WorkOrderActivity.LogSource.System, DbType.Byte, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.LogSource.ToString, "<>", DTO.Table.WorkOrderActivity.LogSource.System, DbType.Byte, ""))
 
         Dim dsHistory As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkOrderInformation.WorkOrderCautions", Me.m_UserPrivs, gp, OrderBy)
 
@@ -920,7 +920,7 @@ Public Class WorkOrder
         '== need to group the search items, as an AND group
         Dim gp As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
 
-        gp.AddItemToSearch(New Utilities.Search.Item(WorkOrderField.Fields.WorkOrderId.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(WorkOrderField.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
         Dim dsDataFields As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkOrderInformation.WorkOrderField", Me.m_UserPrivs, gp)
         dsWorkOrder.Tables.Add(dsDataFields.Tables(0).Copy)
     End Sub

@@ -55,7 +55,7 @@ Partial Public Class WorkOrderMain
                         If Not objOrderHelper.Values.CloseDate.HasValue Then
                             objOrderHelper.Values.CloseDate = objOrderHelper.Values.SystemCloseDate
                         End If
-                        CreateLogEntryForSingleOrder(objOrderHelper.Values, logMessage, Common.Schema.WorkOrderActivity.LogSource.User)
+                        CreateLogEntryForSingleOrder(objOrderHelper.Values, logMessage, DTO.Table.WorkOrderActivity.LogSource.User)
                         SingleOrderCloseRelatedPackages(objOrderHelper.Values.GUID)
                         SendStatusUpdateEmailToSubscriber(objOrderHelper.Values.GUID, Common.Schema.WorkOrderMain.CurrentStatus.Closed)
                         ' The order row is saved last. An exception from any earlier step (log

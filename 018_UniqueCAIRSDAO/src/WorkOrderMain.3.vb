@@ -140,7 +140,7 @@ Partial Public Class WorkOrderMain
 		If p_modelState.HashTable.Contains("Bad") Then
 			parseOrder = CType(p_modelState.HashTable("Bad"), Boolean)
 		End If
-		Dim OrgGUID As Guid = GuidHelper.ObjectToGuid(orderDr(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.OrgGuid, False)))
+		Dim OrgGUID As Guid = GuidHelper.ObjectToGuid(orderDr(schWOM.Fn(Common.Schema.WorkOrderMain.Fields.OrganizationGUID, False)))
 		' This path always generates a number, so any order number already on the row is
 		' replaced.
 		number = CreateAutomaticOrderNumber(AutoNumberType, OrgGUID, PreFix, parseOrder)

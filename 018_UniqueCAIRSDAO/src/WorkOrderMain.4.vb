@@ -217,17 +217,17 @@ Partial Public Class WorkOrderMain
                 m_settings.Displays.List = "WorkOrderMain.List.WithCircuit"
 
                 ' The circuit option also keeps only rows whose circuit is not NULL.
-                group_v.AddItemToSearch(New Item(tableCircuit.Fn(Schema.View.WorkOrderListViewWithCircuit.Fields.Circuit), " IS NOT ", DBNull.Value, DbType.String))
+                group_v.AddItemToSearch(New Item(tableCircuit.Fn(Schema.View.WorkOrderListViewWithCircuit.Fields.Circuit_Name), " IS NOT ", DBNull.Value, DbType.String))
             End If
         End If
 
         ' Open here means any status other than Cancel and Complete, so InProcess orders also
         ' appear in the open list.
         If whichStatus = Schema.WorkOrderMain.CurrentStatus.Open Then 'include all to display
-            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Byte))
-            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Byte))
+            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Current_Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Byte))
+            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Current_Status), "<>", DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Byte))
         Else
-            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "=", whichStatus, DbType.Byte))
+            group_v.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Current_Status), "=", whichStatus, DbType.Byte))
         End If
 
         ' The trouble flag is always filtered, so with the default False trouble tickets are
@@ -250,7 +250,7 @@ Partial Public Class WorkOrderMain
             DoList(p_modelState, m_settings.Displays.List, Nothing, Nothing)
         Else
             ' Newest ID first is the default handed to DoList_OrderByClause.
-            Dim orderByClause As String = " ORDER BY " & tableExp.Fn(View.WorkOrderListView.Fields.ID) & " DESC"
+            Dim orderByClause As String = " ORDER BY " & tableExp.Fn(View.WorkOrderListView.Fields.GUID) & " DESC"
             DoList(p_modelState, searchGroup, m_settings.Displays.List, DoList_OrderByClause(p_modelState, orderByClause), Nothing)
         End If
     End Sub
@@ -350,8 +350,8 @@ Partial Public Class WorkOrderMain
         ' Cancel and Complete are ORed inside their own group. That group is then ANDed with
         ' the trouble flag and any group-by search, so only closed orders are listed.
         group_closed = New Group(SearchOperator.[OR])
-        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32))
-        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Int32))
+        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Current_Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32))
+        group_closed.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListViewExpanded.Fields.Current_Status), "=", DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Int32))
 
         Dim group_notTrouble As New Group(SearchOperator.[AND])
         ' The filter matches the IsTrouble argument, so passing True lists closed trouble
@@ -406,7 +406,7 @@ Partial Public Class WorkOrderMain
         End If
 
         'Only open Tickets can be dispatched
-        searchGroup.AddItemToSearch(New Item(View.WorkOrderListViewExpanded.Fields.Status.ToString, "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Byte))
+        searchGroup.AddItemToSearch(New Item(View.WorkOrderListViewExpanded.Fields.Current_Status.ToString, "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Byte))
         If p_modelState.HashTable.Contains("GUID") AndAlso (GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID")) = Guid.Empty) Then
             DoList(p_modelState, display, Nothing, Nothing)
         Else
@@ -450,7 +450,7 @@ Partial Public Class WorkOrderMain
 
         End If
 
-        group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Status), "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32))
+        group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Current_Status), "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32))
         group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.IsTroubleTicket), "=", IsTrouble, DbType.Boolean))
         ' Only open orders whose WarnOnCreateByWorkCenterGUID equals the user's GUID are
         ' listed.
@@ -459,7 +459,7 @@ Partial Public Class WorkOrderMain
         If p_modelState.HashTable.Contains("GUID") AndAlso (GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID")) = Guid.Empty) Then
             DoList(p_modelState, display, Nothing, Nothing)
         Else
-            Dim orderByClause As String = " ORDER BY " & tableExp.Fn(View.WorkOrderListView.Fields.ID) & " DESC"
+            Dim orderByClause As String = " ORDER BY " & tableExp.Fn(View.WorkOrderListView.Fields.GUID) & " DESC"
             DoList(p_modelState, group_By, display, DoList_OrderByClause(p_modelState, orderByClause), Nothing)
         End If
     End Sub
@@ -483,7 +483,7 @@ Partial Public Class WorkOrderMain
         ' The default newest-first order is stored only when none is present, so an order
         ' already in the model state is kept.
         If p_modelState.HashTable("OrderByClause") Is Nothing Then
-            Dim orderByClause As String = " ORDER BY " & listView.Fn(View.WorkOrderListView.Fields.ID) & " DESC"
+            Dim orderByClause As String = " ORDER BY " & listView.Fn(View.WorkOrderListView.Fields.GUID) & " DESC"
             p_modelState.HashTable("OrderByClause") = orderByClause
         End If
         searchListView = DoMyOrderTroubleList_GetStandardSearch(listView, isTrouble)

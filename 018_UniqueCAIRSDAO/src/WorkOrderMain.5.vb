@@ -66,7 +66,7 @@ Partial Public Class WorkOrderMain
             Dim iCount As Integer
             ' COUNT skips null WorkOrderGUIDs. A scalar that cannot convert to Integer gives
             ' 0, so callers always get a number.
-            iCount = ConvHelper.TryInteger(ExecuteScalarBySearch(dao, schWorkOrderView.TableOrViewName, "COUNT(" & schWorkOrderView.Fn(WorkOrderListView.Fields.WorkOrderGUID) & ")", groLevel0, False, False), 0)
+            iCount = ConvHelper.TryInteger(ExecuteScalarBySearch(dao, schWorkOrderView.TableOrViewName, "COUNT(" & schWorkOrderView.Fn(WorkOrderListView.Fields.GUID) & ")", groLevel0, False, False), 0)
             ' Callers read the count from ReturnValue, not from a return value.
             p_modelState.HashTable("ReturnValue") = iCount
         End Using
@@ -98,7 +98,7 @@ Partial Public Class WorkOrderMain
         builder.AddRawSQLText("SELECT " & schWorkOrderWorkCenter.TableName & ".* ")
         builder.AddRawSQLText(" FROM " & schWorkOrderWorkCenter.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID), "=", _
+        builder.AddSQLExpression(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID), "=", _
                            workOrderGUID, DbType.Guid)
 
 
@@ -127,7 +127,7 @@ Partial Public Class WorkOrderMain
             'Citation 18828
             Dim newDR As DataRow
             newDR = ds.Tables(0).NewRow
-            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID)) = workOrderGUID
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID)) = workOrderGUID
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SiteLocationGUID)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SiteLocationGUID))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SchedulingOptions)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SchedulingOptions))
@@ -355,7 +355,7 @@ Partial Public Class WorkOrderMain
             drFieldPosition = dtWOFieldPos.NewRow
             ' The work center row is looked up once per source row, and the association values
             ' are copied into each position row.
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Components are read through the WorkFlowFieldOld SortNumber column, so
@@ -376,7 +376,7 @@ Partial Public Class WorkOrderMain
             drWO_WCA = GetWOWorkCenterDataRow(drField, workOrderGUID)
 
             drFieldPosition = dtWOFieldPos.NewRow
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Field positions are shifted past the rows already in the table. For example,
@@ -429,7 +429,7 @@ Partial Public Class WorkOrderMain
             drWO_WCA = GetWOWorkCenterDataRow(drField, workOrderGUID)
 
             drFieldPosition = dtWOFieldPos.NewRow
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Positions are taken as stored, with no offset for rows already present.

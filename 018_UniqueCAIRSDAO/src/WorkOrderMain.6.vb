@@ -32,9 +32,9 @@ Partial Public Class WorkOrderMain
         ' because both values are read from it to filter the association table.
         dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID, False)), DbType.Byte)
         dc.AddRawSQLText(" AND " & tblWOWorkCenterAssoc.TableName & ".")
-        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.WorkOrderGUID, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID, False)), DbType.Guid)
+        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.OrderGUID, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID, False)), DbType.Guid)
         dc.AddRawSQLText(" AND " & tblWOWorkCenterAssoc.TableName & ".")
-        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.WOGUID, False), "=", p_workOrderGUID, DbType.Guid)
+        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.OrderGUID, False), "=", p_workOrderGUID, DbType.Guid)
         daMain.SelectCommand = dc.BuildDbCommand(True)
         daMain.SelectCommand.Connection = dbCon
 

@@ -172,9 +172,9 @@ Partial Public Class WorkOrderMain
             BuildRelatedRecord(workOrderGUID, RelatedRecordGUID, RelatedRecordType, displayName)
         End If
 
-        If GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.SetGUID.ToString)) <> Guid.Empty Then
+        If GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.SetMainGUID.ToString)) <> Guid.Empty Then
             RelatedRecordType = "SetDevices"
-            RelatedRecordGUID = GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.SetGUID.ToString))
+            RelatedRecordGUID = GuidHelper.ObjectToGuid(drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.SetMainGUID.ToString))
             displayName = GetNumberName(FindSetMain(RelatedRecordGUID))
 
             BuildRelatedRecord(workOrderGUID, RelatedRecordGUID, RelatedRecordType, displayName)

@@ -191,7 +191,7 @@ Partial Public Class WorkOrderMain
     ''' request.
     ''' </summary>
     Private Sub DoInsertFromAPI(ByVal p_modelState As ModelState)
-        StandardActions.AddOrderFromAPI(p_modelState, m_UserPrivs.CoreUser)
+        Framework.Orders.Data.StandardActions.AddOrderFromAPI(p_modelState, m_UserPrivs.CoreUser)
     End Sub
 
 #End Region ''region " ManageCustomActionKey "
@@ -243,7 +243,7 @@ Partial Public Class WorkOrderMain
                     ' The status is changed before logging and notifying. The row is saved last,
                     ' after the log entry and email calls have run.
                     workOrder.Values.CurrentStatus = DTO.Table.WorkOrderMain.CurrentStatus.OnHold
-                    CreateLogEntryForSingleOrder(workOrder.Values, logMessage, Schema.WorkOrderActivity.LogSource.System)
+                    CreateLogEntryForSingleOrder(workOrder.Values, logMessage, DTO.Table.WorkOrderActivity.LogSource.System)
                     SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, DTO.Table.WorkOrderMain.CurrentStatus.OnHold)
                     MyBase.DoUpdateWithoutDisplay(workOrder.Table, Nothing)
                     atLeastOneSuccessfulUpdate = True
@@ -284,11 +284,11 @@ Partial Public Class WorkOrderMain
                     End If
                     ' A released order always goes to InProgress, whatever its status was before
                     ' the hold.
-                    workOrder.Values.CurrentStatus = Schema.WorkOrderMain.CurrentStatus.InProgress
+                    workOrder.Values.CurrentStatus = DTO.Table.WorkOrderMain.CurrentStatus.Open
                     ' Hold and release are logged with the System source, while cancel below uses
                     ' StatusChange.
-                    CreateLogEntryForSingleOrder(workOrder.Values, logMessage, Schema.WorkOrderActivity.LogSource.System)
-                    SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, Schema.WorkOrderMain.CurrentStatus.InProgress)
+                    CreateLogEntryForSingleOrder(workOrder.Values, logMessage, DTO.Table.WorkOrderActivity.LogSource.System)
+                    SendStatusUpdateEmailToSubscriber(workOrder.Values.GUID, DTO.Table.WorkOrderMain.CurrentStatus.Open)
                     MyBase.DoUpdateWithoutDisplay(workOrder.Table, Nothing)
                     atLeastOneSuccessfulUpdate = True
                 Catch ex As Exception
@@ -323,7 +323,7 @@ Partial Public Class WorkOrderMain
                     If Not workOrder.Values.CloseDate.HasValue Then
                         workOrder.Values.CloseDate = workOrder.Values.SystemCloseDate.Value      'if there is no manual CloseDate set CloseDate just like SystemCloseDate
                     End If
-                    CreateLogEntryForSingleOrder(workOrder.Values, logMessage, Schema.WorkOrderActivity.LogSource.StatusChange)
+                    CreateLogEntryForSingleOrder(workOrder.Values, logMessage, DTO.Table.WorkOrderActivity.LogSource.StatusChange)
                     ' Runs before this order's row is saved. If this call throws, the order is
                     ' counted as failed and its status change is not saved.
                     SingleOrderCloseRelatedPackages(workOrder.Values.GUID)

@@ -491,7 +491,7 @@ Public Class WorkOrderProjectPackage
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.WorkOrderGUID, False)) = assignmentGUID
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.WorkPackageGUID, False)) = packageGuid
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.PackageOrder, False)) = packageOrderValue
-				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.QuantityAssigned, False)) = requestedQty
+				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.Quantity, False)) = requestedQty
 				' PWY-1370 - misc equip does not get assigned here properly because item is empty.
 				drNewEsi(esiAssignedListView.Fn(Schema.EquipmentServiceAssignedItem.Fields.DateRequested, False)) = Date.Now.Date
 				drNewEsi(esiAssignedListView.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.SystemAssignmentType)) = Guid.Empty

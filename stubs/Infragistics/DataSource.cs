@@ -197,7 +197,7 @@ namespace Infragistics.Win.UltraWinDataSource
             var source = Band.DataSource;
             var e = source.OnCellDataUpdating(this, column, value);
             if (e.Cancel) return;
-            if (e.CacheData) values[column] = value; else values.Remove(column);
+            if (e.CacheData) values[column] = e.NewValue; else values.Remove(column);
             source.OnCellDataUpdated(this, column);
             ParentCollection?.OnItemChanged(this);
         }
@@ -372,7 +372,8 @@ namespace Infragistics.Win.UltraWinDataSource
         public CellDataUpdatingEventArgs(UltraDataRow row, UltraDataColumn column, object newValue) { Row = row; Column = column; NewValue = newValue; }
         public UltraDataRow Row { get; }
         public UltraDataColumn Column { get; }
-        public object NewValue { get; }
+        /// <summary>The value to store; a handler may replace it.</summary>
+        public object NewValue { get; set; }
         /// <summary>Whether the source keeps the new value; the handler that stores it itself clears this.</summary>
         public bool CacheData { get; set; } = true;
     }

@@ -85,6 +85,10 @@ CREATE OR REPLACE FUNCTION datediff(text, timestamp, timestamp) RETURNS integer 
     WHEN 's' THEN extract(epoch FROM date_trunc('second', $3) - date_trunc('second', $2))
     WHEN 'millisecond' THEN floor(extract(epoch FROM $3 - $2) * 1000) WHEN 'ms' THEN floor(extract(epoch FROM $3 - $2) * 1000)
     ELSE $3::date - $2::date END::integer $$;
+-- a number where DATEADD/DATEDIFF take a date counts days from 1900-01-01 (DATEDIFF(dd, 0, x))
+CREATE OR REPLACE FUNCTION datediff(text, integer, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT datediff($1, TIMESTAMP '1900-01-01' + $2 * INTERVAL '1 day', $3) $$;
+CREATE OR REPLACE FUNCTION datediff(text, timestamp, integer) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT datediff($1, $2, TIMESTAMP '1900-01-01' + $3 * INTERVAL '1 day') $$;
+CREATE OR REPLACE FUNCTION dateadd(text, numeric, integer) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$ SELECT dateadd($1, $2, TIMESTAMP '1900-01-01' + $3 * INTERVAL '1 day') $$;
 -- catalog views that the product's DDL code reads (names in the case they were declared)
 CREATE OR REPLACE FUNCTION sys.tds_name(text) RETURNS citext LANGUAGE sql STABLE AS
   'SELECT coalesce((SELECT name FROM sys.tds_names WHERE lname = $1), $1)::citext';
@@ -132,7 +136,14 @@ CREATE OR REPLACE FUNCTION object_id(text) RETURNS integer LANGUAGE sql STABLE A
   'SELECT object_id FROM sys.objects WHERE name = regexp_replace(regexp_replace($1, ''^.*\.'', ''''), ''[\[\]"]'', '''', ''g'')::citext LIMIT 1';
 CREATE OR REPLACE FUNCTION object_id(text, text) RETURNS integer LANGUAGE sql STABLE AS 'SELECT object_id($1)';
 CREATE OR REPLACE VIEW sys.tables AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'U';
-CREATE OR REPLACE VIEW sys.views AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'V';
+CREATE OR REPLACE VIEW sys.views AS SELECT object_id, name, schema_id, type, type_desc, false AS is_ms_shipped FROM sys.objects WHERE type = 'V';
+-- OBJECTPROPERTY for the properties the product asks: no view here is schema bound
+CREATE OR REPLACE FUNCTION objectproperty(integer, text) RETURNS integer LANGUAGE sql STABLE AS $$
+  SELECT CASE lower($2) WHEN 'isschemabound' THEN 0
+    WHEN 'isview' THEN (SELECT CASE WHEN type = 'V' THEN 1 ELSE 0 END FROM sys.objects WHERE object_id = $1)
+    WHEN 'isusertable' THEN (SELECT CASE WHEN type = 'U' THEN 1 ELSE 0 END FROM sys.objects WHERE object_id = $1)
+    WHEN 'istable' THEN (SELECT CASE WHEN type = 'U' THEN 1 ELSE 0 END FROM sys.objects WHERE object_id = $1)
+    WHEN 'isprocedure' THEN (SELECT CASE WHEN type = 'P' THEN 1 ELSE 0 END FROM sys.objects WHERE object_id = $1) END $$;
 CREATE OR REPLACE VIEW sys.procedures AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'P';
 CREATE OR REPLACE VIEW sys.schemas AS SELECT 1 AS schema_id, 'dbo'::citext AS name;
 CREATE OR REPLACE VIEW sys.columns AS
@@ -196,6 +207,20 @@ CREATE OR REPLACE FUNCTION isnull(citext, citext) RETURNS citext LANGUAGE sql IM
 CREATE OR REPLACE FUNCTION isnull(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2::boolean)';
 CREATE OR REPLACE FUNCTION isnull(citext, integer) RETURNS citext LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2::text::citext)';
 CREATE OR REPLACE FUNCTION isnull(text, integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT coalesce($1, $2::text)';
+-- ROUND of a float (PostgreSQL rounds numeric only); a third argument other than 0 truncates
+CREATE OR REPLACE FUNCTION round(double precision, integer) RETURNS double precision LANGUAGE sql IMMUTABLE AS 'SELECT round($1::numeric, $2)::double precision';
+CREATE OR REPLACE FUNCTION round(double precision, integer, integer) RETURNS double precision LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN $3 = 0 THEN round($1::numeric, $2) ELSE trunc($1::numeric, $2) END::double precision';
+CREATE OR REPLACE FUNCTION round(numeric, integer, integer) RETURNS numeric LANGUAGE sql IMMUTABLE AS 'SELECT CASE WHEN $3 = 0 THEN round($1, $2) ELSE trunc($1, $2) END';
+-- STR(number [, length [, decimals]]): right-aligned in length (10) characters, stars when it does not fit
+CREATE OR REPLACE FUNCTION str(double precision, integer, integer) RETURNS text LANGUAGE sql IMMUTABLE AS
+  'SELECT CASE WHEN length(round($1::numeric, $3)::text) > $2 THEN repeat(''*'', $2) ELSE lpad(round($1::numeric, $3)::text, $2) END';
+CREATE OR REPLACE FUNCTION str(double precision, integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT str($1, $2, 0)';
+CREATE OR REPLACE FUNCTION str(double precision) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT str($1, 10, 0)';
+-- RTRIM/LTRIM of a number take its text, as SQL Server converts it
+CREATE OR REPLACE FUNCTION rtrim(bigint) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
+CREATE OR REPLACE FUNCTION ltrim(bigint) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
+CREATE OR REPLACE FUNCTION rtrim(integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
+CREATE OR REPLACE FUNCTION ltrim(integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
 -- computed columns: a generated column of the type that the expression gives
 CREATE OR REPLACE FUNCTION sys.tds_add_computed(tbl text, col text, expr text) RETURNS void LANGUAGE plpgsql AS $$
 DECLARE t text;

@@ -548,6 +548,10 @@ namespace SqlServerStandIn
             }
             if (name == "count" && node.OverClause == null)
                 Replace(node, () => "CAST(" + Emit(node) + " AS integer)");
+            // CONCAT as || of the texts (NULL as empty): PostgreSQL's concat is not immutable, so a computed
+            // column could not use it
+            if (name == "concat" && node.Parameters.Count > 0)
+                Replace(node, () => "(" + string.Join(" || ", node.Parameters.Select(p => "coalesce(CAST(" + Emit(p) + " AS text), '')")) + ")");
         }
 
         public override void Visit(ConvertCall node)
@@ -582,7 +586,36 @@ namespace SqlServerStandIn
         {
             if (node.Collation != null && node.Collation.Value.IndexOf("_CS", StringComparison.OrdinalIgnoreCase) >= 0 && node.DataType != null && PgType(node.DataType) == "citext")
                 Replace(node.DataType, () => "text");
+            // SQL Server takes a default of another type than its column (uniqueidentifier DEFAULT getdate(),
+            // uniqueidentifier DEFAULT 0, tinyint DEFAULT newid()) and converts it only when an insert uses it; PostgreSQL refuses the
+            // column. Casting through text keeps both: the table is made, and using such a default fails as
+            // it does there. A number on a date column counts days from 1900-01-01, on a binary one it is its 4 bytes,
+            // as SQL Server reads them.
+            var expr = node.DefaultConstraint?.Expression;
+            if (expr == null || node.DataType == null) return;
+            var def = expr;
+            while (def is ParenthesisExpression pe) def = pe.Expression;
+            string type = PgType(node.DataType), baseType = type.Split('(')[0];
+            bool dateFunction = (def is FunctionCall fc && DateFunctions.Contains(fc.FunctionName.Value)) || def is ParameterlessCall;
+            bool number = def is IntegerLiteral || def is NumericLiteral || (def is UnaryExpression ue && (ue.Expression is IntegerLiteral || ue.Expression is NumericLiteral));
+            bool guidFunction = def is FunctionCall g && GuidFunctions.Contains(g.FunctionName.Value);
+            if (baseType == "uuid" && !(def is StringLiteral) && !guidFunction
+                || dateFunction && !DateOrTextTypes.Contains(baseType)
+                || guidFunction && baseType != "uuid" && !DateOrTextTypes.Contains(baseType))
+                Replace(expr, () => "(CAST(CAST(" + Emit(expr) + " AS text) AS " + type + "))");
+            else if (number && baseType == "bytea")
+                Replace(expr, () => "(int4send(CAST(" + Emit(expr) + " AS integer)))");
+            else if (number && (baseType == "timestamp" || baseType == "date"))
+                Replace(expr, () => "(CAST(TIMESTAMP '1900-01-01' + (" + Emit(expr) + ") * INTERVAL '1 day' AS " + type + "))");
         }
+
+        static readonly HashSet<string> GuidFunctions = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "newid", "newsequentialid" };
+
+        static readonly HashSet<string> DateFunctions = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+            { "getdate", "getutcdate", "sysdatetime", "sysutcdatetime", "sysdatetimeoffset" };
+
+        static readonly HashSet<string> DateOrTextTypes = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+            { "timestamp", "timestamptz", "date", "time", "text", "citext", "varchar", "char", "bpchar", "datetimeoffset" };
 
         public override void Visit(IdentityOptions node)
         {

@@ -1,51 +1,20 @@
-Imports System.Data.SqlClient
 Imports Unique.CAIRS.Common.Helpers.DAOCore.Log
 Imports Unique.CoreBase.Root.DAOCore
 
-''' <summary>
-''' A fresh database on the SQL Server stand-in (stubs/SqlServer) with the two service tables the
-''' helper reads and writes, dropped at the end.
-''' </summary>
-Public NotInheritable Class ServiceDatabase
-    Implements IDisposable
+Public Class HelperServiceLogTests
+    Implements IClassFixture(Of StandInDatabase)
 
-    Private Const Server As String = "Server=127.0.0.1,1433;User ID=sa;Password=StandIn_1;Encrypt=false"
-    Private ReadOnly m_name As String = "CommonTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly m_db As StandInDatabase
 
-    Public Sub New()
-        Execute(Server, "CREATE DATABASE [" & m_name & "]")
-        ConnectionString = New SqlConnectionStringBuilder(Server) With {.InitialCatalog = m_name}.ConnectionString
-        Execute(ConnectionString, "CREATE TABLE [ServiceManagerConfiguration] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [Service_Action_Name] nvarchar(100) NOT NULL,
+    Public Sub New(ByVal db As StandInDatabase)
+        m_db = db
+        DAOSettings.OverrideConnectionString = db.ConnectionString
+        If StandInDatabase.Execute(db.ConnectionString, "SELECT OBJECT_ID('ServiceManagerStatus')") IsNot DBNull.Value Then Return
+        StandInDatabase.Execute(db.ConnectionString, "CREATE TABLE [ServiceManagerConfiguration] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [Service_Action_Name] nvarchar(100) NOT NULL,
             [Startup_Type] tinyint NOT NULL DEFAULT 0, [Start_Wait_Time_Sec] int NULL, [Cycle_Period_Sec] int NULL, [Start_Time] nvarchar(20) NULL,
             [Start_Time_Hourly_Variance] tinyint NULL, [Weekly_Start_Day] tinyint NULL, [Monthly_Start_Day] tinyint NULL,
             [Notification_Level] tinyint NOT NULL, [Disabled] bit NULL, [EventTypeGUID] uniqueidentifier NULL)")
-        Execute(ConnectionString, "CREATE TABLE [ServiceManagerStatus] ([ServiceManagerGUID] uniqueidentifier NOT NULL PRIMARY KEY, [Process_Current_Record] int NOT NULL)")
-    End Sub
-
-    Public ReadOnly Property ConnectionString As String
-
-    Public Shared Function Execute(ByVal connection As String, ByVal sql As String) As Object
-        Using c As New SqlConnection(connection)
-            c.Open()
-            Return New SqlCommand(sql, c).ExecuteScalar()
-        End Using
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        DAOSettings.OverrideConnectionString = Nothing
-        SqlConnection.ClearAllPools()
-        Execute(Server, "DROP DATABASE [" & m_name & "]")
-    End Sub
-End Class
-
-Public Class HelperServiceLogTests
-    Implements IClassFixture(Of ServiceDatabase)
-
-    Private ReadOnly m_db As ServiceDatabase
-
-    Public Sub New(ByVal db As ServiceDatabase)
-        m_db = db
-        DAOSettings.OverrideConnectionString = db.ConnectionString
+        StandInDatabase.Execute(db.ConnectionString, "CREATE TABLE [ServiceManagerStatus] ([ServiceManagerGUID] uniqueidentifier NOT NULL PRIMARY KEY, [Process_Current_Record] int NOT NULL)")
     End Sub
 
     ''' <summary>
@@ -54,16 +23,16 @@ Public Class HelperServiceLogTests
     ''' </summary>
     Private Function RecordsWritten(ByVal level As Unique.DTO.Table.ServiceManagerLogging.NotificationLevel) As Integer()
         Dim guid As Guid = Guid.NewGuid()
-        ServiceDatabase.Execute(m_db.ConnectionString, String.Format("INSERT INTO ServiceManagerConfiguration (GUID, Service_Action_Name, Notification_Level) VALUES ('{0}', '{1}', {2});
+        StandInDatabase.Execute(m_db.ConnectionString, String.Format("INSERT INTO ServiceManagerConfiguration (GUID, Service_Action_Name, Notification_Level) VALUES ('{0}', '{1}', {2});
             INSERT INTO ServiceManagerStatus VALUES ('{0}', 0)", guid, level, CByte(level)))
         Dim state As New Unique.Utilities.ModelState("Import")
         state.HashTable("ServiceManagerProcessesName") = level.ToString
         Dim stored As New List(Of Integer)
         Using helper As New ServiceLogHelper(state, Nothing, False)
             helper.UpdateCurrentRecord(5)
-            stored.Add(CInt(ServiceDatabase.Execute(m_db.ConnectionString, "SELECT Process_Current_Record FROM ServiceManagerStatus WHERE ServiceManagerGUID = '" & guid.ToString & "'")))
+            stored.Add(CInt(StandInDatabase.Execute(m_db.ConnectionString, "SELECT Process_Current_Record FROM ServiceManagerStatus WHERE ServiceManagerGUID = '" & guid.ToString & "'")))
             helper.UpdateCurrentRecord(6, updateForMinimal:=True)
-            stored.Add(CInt(ServiceDatabase.Execute(m_db.ConnectionString, "SELECT Process_Current_Record FROM ServiceManagerStatus WHERE ServiceManagerGUID = '" & guid.ToString & "'")))
+            stored.Add(CInt(StandInDatabase.Execute(m_db.ConnectionString, "SELECT Process_Current_Record FROM ServiceManagerStatus WHERE ServiceManagerGUID = '" & guid.ToString & "'")))
         End Using
         Return stored.ToArray
     End Function

@@ -42,6 +42,20 @@ Public Class SchemaDefinitionsTests
         Assert.Empty(failures)
     End Sub
 
+    ''' <summary>
+    ''' The database creator's first step: every table class becomes a DataTable with its columns,
+    ''' keys, indexes and foreign keys; a view class that inherits a table class is no table.
+    ''' </summary>
+    <Fact>
+    Public Sub TheCreatorFillsADataSetWithEveryTable()
+        Dim ds As New DataSet
+        Utility.TableCreationManagement.CreateAllCAIRSTablesInDataset(ds, Nothing, Nothing)
+
+        Assert.True(ds.Tables.Count > 800, ds.Tables.Count.ToString)
+        Assert.True(ds.Tables.Contains("ChartGridByUser"))
+        Assert.False(ds.Tables.Contains(View.BillingRunCostTransferInvoices.ViewNameShared))
+    End Sub
+
     <Fact>
     Public Sub TheSubscriberRouteOfTheAccountsJoinsEachTableOnce()
         Dim sql As String = New View.AccountByTCOAndSubscriber().CreateViewSelectQueryText(DBField.EnumDBType.SQLServer)

@@ -37,6 +37,8 @@ Partial Public Class AddModifyDisplayControl
     Public Event GridAfterRowUpdate(ByVal e As RowEventArgs)
     Public Event GridCellChange(ByVal sender As Object, ByVal e As CellEventArgs)
     Public Event GridBeforeCellActivate(ByVal sender As Object, ByVal e As CancelableCellEventArgs)
+    ''' <summary>Before the drop-down list of a field's cell opens; Cancel keeps it closed.</summary>
+    Public Event GridBeforeCellListDropDown(ByVal sender As Object, ByVal e As CancelableCellEventArgs)
     Public Event GridHeaderClick(ByVal sender As Object, ByVal e As DoubleClickRowEventArgs)
     Public Event GridCreated(ByVal sender As Object, ByVal grid As UltraGrid)
     Public Event GridOverrideCellEditMode(ByVal columnName As String, ByRef cellEditMode As Activation)
@@ -548,6 +550,10 @@ Partial Public Class AddModifyDisplayControl
 
     Private Sub m_grid_AfterRowUpdate(ByVal sender As Object, ByVal e As RowEventArgs) Handles m_grid.AfterRowUpdate
         If Not m_loading Then RaiseEvent GridAfterRowUpdate(e)
+    End Sub
+
+    Private Sub m_grid_BeforeCellListDropDown(ByVal sender As Object, ByVal e As CancelableCellEventArgs) Handles m_grid.BeforeCellListDropDown
+        RaiseEvent GridBeforeCellListDropDown(Me, e)
     End Sub
 
     Private Sub m_grid_CellChange(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grid.CellChange

@@ -52,7 +52,7 @@ Public Class CAIRSActionBaseMenu
         Try
             lvActions.Items.Clear()
             m_images.Images.Clear()
-            For Each helper In m_actions
+            For Each helper As ActionHelper In m_actions
                 If Not Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed(helper.ActionItem.Key) Then Continue For
                 If helper.Image IsNot Nothing Then m_images.Images.Add(helper.ActionItem.Key, helper.Image)
                 Dim item As New ListViewItem(New String() {helper.Name, helper.Description}) With {.Tag = helper, .ImageKey = helper.ActionItem.Key, .ToolTipText = helper.Description}
@@ -65,7 +65,7 @@ Public Class CAIRSActionBaseMenu
     End Sub
 
     Public Overrides Sub SetDefaultActions()
-        For Each helper In m_actions
+        For Each helper As ActionHelper In m_actions
             SetAction(helper.ActionItem.Key, True, m_images.Images.IndexOfKey(helper.ActionItem.Key), helper.Name)
         Next
     End Sub

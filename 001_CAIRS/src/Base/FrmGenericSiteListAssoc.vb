@@ -43,7 +43,7 @@ Public Class FrmGenericSiteListAssoc
         If TreeController Is Nothing Then Return
         Dim schema As IClsSiteAssociationSchema = m_siteAssociation.SiteAssociationSchema
         Dim associated As DataTable = TreeController.PrimaryDataSet.Tables(0)
-        Dim mstate As New ModelState(Site.List)
+        Dim mstate As New ModelState(Unique.CAIRS.Common.Actions.Site.List)
         WinController.TransferControl(mstate)
         Dim dsSites As DataSet = CType(mstate.HashTable("DataSet"), DataSet)
         For Each site As DataRow In dsSites.Tables(0).Rows

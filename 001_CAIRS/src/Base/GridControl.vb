@@ -116,11 +116,18 @@ Public Class GridControl
         End Get
     End Property
 
-    ''' <summary>The error of the last load (Nothing when it succeeded).</summary>
-    Public ReadOnly Property LoadException As Exception
+    ''' <summary>
+    ''' The error of the last load (Nothing when it succeeded). A form may set it to show a message
+    ''' in the emptied grid instead of rows (e.g. "(Search to view results.)"); Nothing clears it.
+    ''' </summary>
+    Public Property LoadException As Exception
         Get
             Return m_loadException
         End Get
+        Set(value As Exception)
+            m_loadException = value
+            If value IsNot Nothing Then ClearGridContents(value.Message, True)
+        End Set
     End Property
 
     ''' <summary>The same as LoadException.</summary>

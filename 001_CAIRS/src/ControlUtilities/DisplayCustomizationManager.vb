@@ -120,7 +120,7 @@ Public Class DisplayCustomizationManager
     End Property
 
     Private Function IsSiteField() As Boolean
-        If m_gridColumn IsNot Nothing AndAlso m_gridColumn.Key = Schema.Site.Fields.SiteName.ToString Then
+        If m_gridColumn IsNot Nothing AndAlso m_gridColumn.Key = Schema.Site.Fields.Site.ToString Then
             Return True
         End If
         Return False
@@ -785,16 +785,16 @@ Public Class DisplayCustomizationManager
             Dim dtSave As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(defCustom, False, False)
 
             'Load column vars up for OULs we'll save below
-            Dim gridColumnWidthOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnWidth, False)).Ordinal
-            Dim gridColumnAppearanceOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.DisplayAppCode, False)).Ordinal
-            Dim gridColumnNameOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnName, False)).Ordinal
-            Dim gridColumnOrderOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnOrder, False)).Ordinal
-            Dim gridColumnTableNameOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.TableName, False)).Ordinal
-            Dim gridColumnVisibleOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.ColumnVisible, False)).Ordinal
+            Dim gridColumnWidthOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Column_Width, False)).Ordinal
+            Dim gridColumnAppearanceOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.DisplayKey, False)).Ordinal
+            Dim gridColumnNameOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Field_Name, False)).Ordinal
+            Dim gridColumnOrderOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Position, False)).Ordinal
+            Dim gridColumnTableNameOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Table_Name, False)).Ordinal
+            Dim gridColumnVisibleOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Visible, False)).Ordinal
             ' -1 marks schemas with no read-only field. Rows then skip the read-only value, and
             ' hstReadonlyByField may be Nothing.
             Dim gridColumnReadonlyOrdinal As Integer = -1
-            Dim gridColumnHiddenInSearchOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.HiddenInSearch, False)).Ordinal
+            Dim gridColumnHiddenInSearchOrdinal As Integer = dtSave.Columns(defCustom.Fn(Common.Schema.BaseDisplayCustomization.Fields.Hidden_In_Search, False)).Ordinal
 
             'Only look for the read only column OUL when needed
             If defCustom.HasReadOnlyField() Then
@@ -822,7 +822,7 @@ Public Class DisplayCustomizationManager
                 ' column are never saved.
                 If IsControlColumn(colCurrentGridColumn) Then
                     Continue For
-                ElseIf Unique.CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.IsRowManagerColumn(colCurrentGridColumn) Then
+                ElseIf CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.IsRowManagerColumn(colCurrentGridColumn) Then
                     Continue For
                 ElseIf Not dt.Columns.Contains(colCurrentGridColumn.Key) Then
                     Continue For

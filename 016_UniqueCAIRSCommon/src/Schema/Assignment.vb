@@ -11,7 +11,7 @@ Public Class Assignment
     Implements IClsChangedSchema
 
 #Region "Declarations"
-    Private Const TblName As String = "Assignment"
+    Public Const TblName As String = "Assignment"
     Private m_DbFields As DBFieldCollection
     Public Enum Fields
         GUID

@@ -6,7 +6,7 @@
 Namespace Schema
     Partial Class ChartGridByUser
         Partial Class TableDefinition
-            Public Const TblName As String = "TableDefinition"
+            Public Const TblName As String = "ChartGridByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

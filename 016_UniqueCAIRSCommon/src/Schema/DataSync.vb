@@ -101,6 +101,11 @@ Public Class DataSync
         AddRec
         ModifyRec
         DeleteRec
+        ' Comparison results of a switch row against CAIRS (018 SwitchSync stores them in the sync rows' Status).
+        Data_Match = 4
+        Data_MissMatch = 5
+        Exist_In_Cairs_Only = 6
+        Exist_In_Switch_Only = 7
     End Enum
 End Class
 #End Region

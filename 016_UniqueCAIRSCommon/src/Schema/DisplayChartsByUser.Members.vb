@@ -6,7 +6,7 @@
 Namespace Schema
     Partial Class DisplayChartsByUser
         Partial Class TableDefinition
-            Public Const TblName As String = "TableDefinition"
+            Public Const TblName As String = "DisplayChartsByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

@@ -6,7 +6,7 @@
 Namespace Schema
     Partial Class LastUrlByUser
         Partial Class TableDefinition
-            Public Const TblName As String = "TableDefinition"
+            Public Const TblName As String = "LastUrlByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

@@ -6,7 +6,7 @@
 Namespace Schema
     Partial Class MenuSettingsByUser
         Partial Class TableDefinition
-            Public Const TblName As String = "TableDefinition"
+            Public Const TblName As String = "MenuSettingsByUser"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

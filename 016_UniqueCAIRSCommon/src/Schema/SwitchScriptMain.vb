@@ -83,6 +83,9 @@ Namespace Schema
 
             m_DbFields.Add(New DBField(TableName, Fields.Script_Help.ToString(), False, GetType(String), 0, DbFieldDefault.User, Nothing, Nothing, Nothing, "Provides Help for Switch Script Information.", False, Nothing, False, Nothing, Nothing))
 
+            ' Set for scripts that run after the other scripts of a change; an added row picks only scripts without it.
+            m_DbFields.Add(New DBField(TableName, Fields.AddAtEnd.ToString(), False, GetType(Boolean), 0, DbFieldDefault.User, Nothing, Nothing, Nothing, "Runs the script after the other scripts of the change.", False, Nothing, False, Nothing, Nothing))
+
             Return m_DbFields
         End Function
 
@@ -253,6 +256,7 @@ Namespace Schema
             Enabled
             SwitchScriptMainGuid
             UID
+            AddAtEnd
         End Enum
     End Class
 End Namespace

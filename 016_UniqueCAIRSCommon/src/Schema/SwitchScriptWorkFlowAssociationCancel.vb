@@ -132,6 +132,8 @@ Namespace Schema
             m_DbFields.Add(dbfWorkOrderRuntime)
 
             m_DbFields.Add(New DBField(TableName, Fields.RunFromWorkCenterGUID.ToString(), False, GetType(Guid), , DbFieldDefault.eAutoIncrement, , , , "Identifies the Run From Work Center."))
+            m_DbFields.Add(New DBField(TableName, Fields.ExecOrder.ToString(), False, GetType(Byte), , DbFieldDefault.eAutoIncrement, , , , "Provides the order in which the assigned script runs."))
+            m_DbFields.Add(New DBField(TableName, Fields.TableKeyValue.ToString(), False, GetType(Guid), , DbFieldDefault.eAutoIncrement, , , , "Identifies the record the script is assigned to."))
 
             Return m_DbFields
         End Function

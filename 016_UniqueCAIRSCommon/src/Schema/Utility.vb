@@ -329,7 +329,9 @@ Namespace Schema
         ' module are not found.
         Dim RefHelper As New ReflectionHelper
         Dim myModules() As System.Reflection.Module = System.Reflection.Assembly.GetExecutingAssembly().GetModules(False)
-        Return RefHelper.ReturnAllClassTypesMatchingInterfaceInModule(myModules(0), GetType(IClsDatabaseSchema).Name)
+        ' A view class that inherits a table class (View.BillingRunCostTransferInvoices) carries the
+        ' table's interfaces too; it is a view, not a table.
+        Return RefHelper.ReturnAllClassTypesMatchingInterfaceInModule(myModules(0), GetType(IClsDatabaseSchema).Name).FindAll(Function(t) Not GetType(IClsDatabaseView).IsAssignableFrom(t))
       End Function
 
       Public Shared Function ReturnAllDBDataDefinitionClassTypes() As List(Of Type)

@@ -135,6 +135,10 @@ Namespace Schema
 
             'used in a subsequent join to indicate if the script has been associated with the request as either a "workorder runtime" script
             'or a "pre: or post: update script".  If this is populated, then this script has been associated
+            'the assigned script's run order and the record it is assigned to
+            m_DbFields.Add(New DBField(scriptTable.TableName, scriptTable.Fn(SwitchScriptTableAssoc.Fields.ExecOrder, False), SwitchScriptAssociation.Fields.ExecOrder.ToString, GetType(Byte)))
+            m_DbFields.Add(New DBField(scriptTable.TableName, scriptTable.Fn(SwitchScriptTableAssoc.Fields.TableKeyValue, False), SwitchScriptAssociation.Fields.KeyValue.ToString, GetType(Guid)))
+
             m_DbFields.Add(New DBField(switchTable.ViewName, "IsAssigned", SwitchScriptAssociation.Fields.IsAssigned.ToString, GetType(Boolean)))
             Return m_DbFields
 
@@ -164,6 +168,8 @@ Namespace Schema
               Script_Name
               WorkOrderRunTime
               RunFromWorkCenterGUID
+              ExecOrder
+              KeyValue
           End Enum
       End Class
    End Class

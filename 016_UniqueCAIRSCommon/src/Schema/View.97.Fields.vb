@@ -16,6 +16,7 @@ Namespace Schema
                 Ignore_On_Changes
                 RowState
                 Needs_Original_Value
+                AddAtEnd
             End Enum
         End Class
     End Class

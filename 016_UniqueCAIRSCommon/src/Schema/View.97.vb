@@ -97,6 +97,7 @@ Namespace Schema
             ' RowState comes from the script row, not from the parameter row.
             m_DbFields.Add(New DBField(scriptMain.TableName, scriptMain.Fn(SwitchScriptMain.Fields.DataRowState, False), SwitchScriptLookup.Fields.RowState.ToString, GetType(String)))
             m_DbFields.Add(parameter(SwitchScriptParameter.Fields.Needs_Original_Value), SwitchScriptLookup.Fields.Needs_Original_Value.ToString)
+            m_DbFields.Add(New DBField(scriptMain.TableName, scriptMain.Fn(SwitchScriptMain.Fields.AddAtEnd, False), SwitchScriptLookup.Fields.AddAtEnd.ToString, GetType(Boolean)))
             Return m_DbFields
          End Function
 

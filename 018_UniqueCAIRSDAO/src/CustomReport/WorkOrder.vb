@@ -90,7 +90,7 @@ Friend Class WorkOrder
     ''' Reads the "GUID" column of the given row.
     ''' </summary>
     Private Function GetOrderGUID(ByVal trOrder As Data.Row) As System.Guid
-        Return GuidHelper.ObjectToGuid(trOrder.Item(WorkOrderMain.Fields.GUID.ToString))
+        Return GuidHelper.ObjectToGuid(trOrder.Item(Schema.WorkOrderMain.Fields.GUID.ToString))
     End Function
 
 
@@ -206,9 +206,9 @@ Friend Class WorkOrder
         objFillTable.AddGuidSearchToSearchGroup(orderTroubleGuid)
         Dim dt As DataTable = objFillTable.FillReportTable
         ' When several rows come back, the last row's trouble ticket becomes the caption.
-        If dt.Columns.Contains(WorkOrderMain.Fields.TroubleTicket.ToString) Then
+        If dt.Columns.Contains(Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString) Then
             For Each dr As DataRow In dt.Rows
-                OrderTable.Caption = ObjectToString(dr.Item(WorkOrderMain.Fields.TroubleTicket.ToString))
+                OrderTable.Caption = ObjectToString(dr.Item(Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString))
             Next
         End If
 
@@ -258,7 +258,7 @@ Friend Class WorkOrder
 
         Dim objFillTable As New FillTableManager(tblDest, Me.Base, Me.CurrentOrderRow)
         ' Keyed on the row's own GUID, so each order in a multi-order run gets only its own notes.
-        objFillTable.AddGuidSearchToSearchGroup(GuidHelper.ObjectToGuid(CurrentOrderRow.Item("GUID")), Note.Fields.TroubleTicketGUID.ToString)
+        objFillTable.AddGuidSearchToSearchGroup(GuidHelper.ObjectToGuid(CurrentOrderRow.Item("GUID")), Schema.Note.Fields.TroubleTicketGUID.ToString)
         objFillTable.FillReportTable()
     End Sub
 
@@ -304,7 +304,7 @@ Friend Class WorkOrder
         'REPLACES CacheServerBilledAssignment.initCache()
         FillBilledAssnTable(tblBilledAssn, biOrderGuid)
 
-        Dim orderFieldName As String = biAssocOrder.Fn(BilledAssignmentOrderAssoc.Fields.OrderGUID)
+        Dim orderFieldName As String = biAssocOrder.Fn(BilledAssignmentOrderAssoc.Fields.WorkOrderGUID)
         Dim orderGUID As Guid = Me.GetOrderGUID(Me.CurrentOrderRow)
 
         '***
@@ -432,9 +432,9 @@ Friend Class WorkOrder
                     LoadCellPhoneDetail(relatedRecordDetail)
                 Case Common.WorkOrders.woDataComponents.componentType.SetDevice
                     LoadSetDeviceDetail(relatedRecordDetail)
-                Case Common.WorkOrders.woDataComponents.componentType.CiscoPhone
+                Case Common.WorkOrders.woDataComponents.componentType.CiscoSet
                     LoadCiscoDetail(relatedRecordDetail)
-                Case Common.WorkOrders.woDataComponents.componentType.AS5300Phone
+                Case Common.WorkOrders.woDataComponents.componentType.AS5300Set
                     LoadAS5300Detail(relatedRecordDetail)
                 ' Keep these cases in step with IsBillByNumberComponentType. A type listed there
                 ' but not here returns Nothing, and the caller then skips the component.
@@ -465,7 +465,7 @@ Friend Class WorkOrder
 			equipServiceLoader.SearchGuidFieldName = "BilledAssignmentGUID"
 			equipClassLoader.SearchGuidFieldName = "BilledAssignmentGUID"
 			For Each trRow As Data.Row In lstAll
-				Dim billedAssnGuid As System.Guid = GuidHelper.ObjectToGuid(trRow(WorkOrderMain.Fields.GUID.ToString))
+				Dim billedAssnGuid As System.Guid = GuidHelper.ObjectToGuid(trRow(Schema.WorkOrderMain.Fields.GUID.ToString))
                 ' A row counts as used if it has an equipment/service item. Billed assignment
                 ' accounts are checked only when it has none.
                 Dim isValid As Boolean = equipServiceLoader.TryLoadFirst(billedAssnGuid) IsNot Nothing
@@ -533,7 +533,7 @@ Friend Class WorkOrder
             ' add number information from the related model state table before checking for the primary number
             Dim dcPhoneNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.SetManagementList.Fields.PhoneNumber.ToString)
             Dim dcResaleNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.SetManagementList.Fields.ResaleNumber.ToString)
-            Dim dcPrimaryNumberPlanListing As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.NumberPlanListing.Fields.DirectoryNumber.ToString)
+            Dim dcPrimaryNumberPlanListing As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.NumberPlanListing.Fields.Directory_Number.ToString)
             For Each drData As DataRow In relatedDetail.PrimaryTable.Rows
                 Me.AddNumberFromRowAndColumn(drData, dcPhoneNumber, relatedDetail)
                 Me.AddNumberFromRowAndColumn(drData, dcResaleNumber, relatedDetail)
@@ -689,7 +689,7 @@ Friend Class WorkOrder
     ''' </summary>
     Private Function IsBillByNumberComponentType(compType As Common.WorkOrders.woDataComponents.componentType) As Boolean
         Select Case compType
-            Case Common.WorkOrders.woDataComponents.componentType.AS5300Phone, Common.WorkOrders.woDataComponents.componentType.CellPhone, Common.WorkOrders.woDataComponents.componentType.CiscoPhone, Common.WorkOrders.woDataComponents.componentType.SetDevice
+            Case Common.WorkOrders.woDataComponents.componentType.AS5300Set, Common.WorkOrders.woDataComponents.componentType.CellPhone, Common.WorkOrders.woDataComponents.componentType.CiscoSet, Common.WorkOrders.woDataComponents.componentType.SetDevice
                 Return True
         End Select
         Return False
@@ -727,7 +727,7 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.Circuit
                 GatherReportData__OrderRelatedRecord_GetRelatedData_Circuit(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.GeneralTask
+            Case Common.WorkOrders.woDataComponents.componentType.General
                 GatherReportData__OrderRelatedRecord_GetRelatedData_General(trBilledAssn, relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.SetDevice
@@ -745,10 +745,10 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.BulkImportProject
                 GatherReportData__OrderRelatedRecord_GetRelatedData_BulkImportProject(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.CiscoPhone
+            Case Common.WorkOrders.woDataComponents.componentType.CiscoSet
                 GatherReportData__OrderRelatedRecord_GetRelatedData_CiscoPhone(trBilledAssn, relateValue, hsConnectivityLoaded)
 
-            Case Common.WorkOrders.woDataComponents.componentType.AS5300Phone
+            Case Common.WorkOrders.woDataComponents.componentType.AS5300Set
                 GatherReportData__OrderRelatedRecord_GetRelatedData_AS5300Phone(trBilledAssn, relateValue, hsConnectivityLoaded)
 
             Case Common.WorkOrders.woDataComponents.componentType.LandRadio
@@ -929,8 +929,8 @@ Friend Class WorkOrder
         Dim circuitGuid As Guid = CType(trCircuit.Item("GUID"), Guid)
         ' Filtered to one circuit, so the ORDER BY on CircuitGUID then SegmentNumber yields
         ' segments in segment-number order. Only the report table's select fields are read.
-        Dim srchItem As Search.Item = Search.Item.NewSearchByGuid(circuitGuid, Me.OrderReport.Sch.Segment.Fn(Segment.Fields.CircuitGUID))
-        Dim dt As DataTable = Me.Base.DoSelectWithoutDisplay(Me.OrderReport.Sch.Segment.TableName, srchItem, False, " ORDER BY " & Me.OrderReport.Sch.Segment.Fn(Segment.Fields.CircuitGUID) & "," & Me.OrderReport.Sch.Segment.Fn(Segment.Fields.SegmentNumber), 0, tblSegment.FieldsForSQLSelect)
+        Dim srchItem As Search.Item = Search.Item.NewSearchByGuid(circuitGuid, Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID))
+        Dim dt As DataTable = Me.Base.DoSelectWithoutDisplay(Me.OrderReport.Sch.Segment.TableName, srchItem, False, " ORDER BY " & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID) & "," & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.SegmentNumber), 0, tblSegment.FieldsForSQLSelect)
         Return dt
     End Function
 
@@ -965,7 +965,7 @@ Friend Class WorkOrder
             ' Scans every row in the report table, not just this fill. The first row with a
             ' matching GUID gets the connectivity, even if an earlier fill added it.
             For Each trAS5300 As Data.Row In tblAS5300.Rows
-                If GuidHelper.ObjectToGuid(trAS5300.Item(WorkOrderMain.Fields.GUID.ToString)) <> dtoAS5300.GUID Then Continue For
+                If GuidHelper.ObjectToGuid(trAS5300.Item(Schema.WorkOrderMain.Fields.GUID.ToString)) <> dtoAS5300.GUID Then Continue For
                 GatherReportData__GetConnectivityData(trBilledAssn, dtoAS5300.GUID, Common.Schema.Assignment.Fields.ConnectAS5300_GUID, trAS5300, hsConnectivityLoaded)
                 Exit For
             Next
@@ -982,7 +982,7 @@ Friend Class WorkOrder
         Dim lstCisco As List(Of DTOView.CiscoMenuList.DTOBasic) = cnCisco.TransferFromDataTable(objCiscoFill.RelatedDataTableFromLastFill)
         For Each dtoCisco As DTOView.CiscoMenuList.DTOBasic In lstCisco
             For Each trCisco As Data.Row In tblCisco.Rows
-                If GuidHelper.ObjectToGuid(trCisco.Item(WorkOrderMain.Fields.GUID.ToString)) <> dtoCisco.GUID Then Continue For
+                If GuidHelper.ObjectToGuid(trCisco.Item(Schema.WorkOrderMain.Fields.GUID.ToString)) <> dtoCisco.GUID Then Continue For
                 GatherReportData__GetConnectivityData(trBilledAssn, dtoCisco.GUID, Common.Schema.Assignment.Fields.ConnectCisco_GUID, trCisco, hsConnectivityLoaded)
                 Exit For
             Next
@@ -1008,7 +1008,7 @@ Friend Class WorkOrder
             For Each trSetMain As Data.Row In tblSetMain.Rows
                 ' Matches the loaded source row to its report row by GUID. Only the first match
                 ' gets the connectivity.
-                If GuidHelper.ObjectToGuid(trSetMain.Item(WorkOrderMain.Fields.GUID.ToString)) <> GuidHelper.ObjectToGuid(drSrcSetMain.Item("GUID")) Then Continue For
+                If GuidHelper.ObjectToGuid(trSetMain.Item(Schema.WorkOrderMain.Fields.GUID.ToString)) <> GuidHelper.ObjectToGuid(drSrcSetMain.Item("GUID")) Then Continue For
                 GatherReportData__GetConnectivityData(trBilledAssn, cnSetMain.Values.GUID, Common.Schema.Assignment.Fields.ConnectSet_GUID, trSetMain, hsConnectivityLoaded)
                 Exit For
             Next
@@ -1080,7 +1080,7 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.Circuit
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_Circuit(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.GeneralTask
+            Case Common.WorkOrders.woDataComponents.componentType.General
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_General(relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.SetDevice
@@ -1101,10 +1101,10 @@ Friend Class WorkOrder
 			Case Common.WorkOrders.woDataComponents.componentType.LandRadio
 				GatherReportData_BilledAssignment_FixReferenceIfNeeded_LandRadio(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.CiscoPhone
+            Case Common.WorkOrders.woDataComponents.componentType.CiscoSet
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_CiscoSet(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.AS5300Phone
+            Case Common.WorkOrders.woDataComponents.componentType.AS5300Set
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_AS5300Set(relateValue)
 
             Case Else
@@ -1306,7 +1306,7 @@ Friend Class WorkOrder
             objFillEquip.AddGuidSearchToSearchGroup(billedAssnGUID, Me.OrderReport.Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID))
             ' The direct order path passes Nothing, so it shows all equipment on the billed
             ' assignment. The component and segment paths limit it to one order.
-            If limitByOrderGUID.HasValue Then objFillEquip.AddGuidSearchToSearchGroup(limitByOrderGUID.Value, OrderReport.Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.OrderGUID))
+            If limitByOrderGUID.HasValue Then objFillEquip.AddGuidSearchToSearchGroup(limitByOrderGUID.Value, OrderReport.Sch.DynamicAssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.WorkOrderGUID))
             objFillEquip.FillReportTable()
 
             '	get related data to model to get additional data associated or related to the model
@@ -1319,7 +1319,7 @@ Friend Class WorkOrder
             'new fillTableManager where search group includes billedassn.guid
             Dim objFillEquip As New FillTableManager(tblEquip, Me.Base, trBilledAssn)
             objFillEquip.AddGuidSearchToSearchGroup(billedAssnGUID, Me.OrderReport.Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID))
-            If limitByOrderGUID.HasValue Then objFillEquip.AddGuidSearchToSearchGroup(limitByOrderGUID.Value, OrderReport.Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.OrderGUID))
+            If limitByOrderGUID.HasValue Then objFillEquip.AddGuidSearchToSearchGroup(limitByOrderGUID.Value, OrderReport.Sch.AssnEquip.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.WorkOrderGUID))
             objFillEquip.FillReportTable()
 
             Me.GatherReportData__LoadAllChildData(tblEquip, trBilledAssn)

@@ -383,7 +383,7 @@ Namespace SwitchReportParser
 
                         ' These two Guid values are the keys of the next two lookups.
                         lineClassCodeGuid = drPortGroup(portGroup.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID, False))
-                        dataLCCGuid = drPortGroup(portGroup.Fn(Common.Schema.SwitchLineClassCode.Fields.DataSwitchClassOfService, False))
+                        dataLCCGuid = drPortGroup(portGroup.Fn(Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID, False))
 
                         'voice COS
                         portGroupSearch.Items.Clear()

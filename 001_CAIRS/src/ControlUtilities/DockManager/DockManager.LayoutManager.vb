@@ -217,7 +217,7 @@ Namespace ControlUtilities.DockManager
 
 			Dim ds As DataSet = ms.HashTable("DataSet")
 
-			If Not IsDatasetWithRows(ds) Then Return defaultLayout
+			If Not ADOMod.IsDatasetWithRows(ds) Then Return defaultLayout
 
 			' Only the first returned row is used.
 			Dim row As DataRow = ds.Tables(0).Rows(0)

@@ -540,7 +540,7 @@ Namespace ControlUtilities.GridTreeController
                     DisplayMessage.ShowMessage("The value entered already exists.", MsgBoxStyle.Information, Nothing)
                     ' Clearing this cell removes the duplicate value so the user must enter a new
                     ' one.
-                    rowManager.RelatedGridRow.Cells(PortGroup.Fields.PortName.ToString).Value = DBNull.Value
+                    rowManager.RelatedGridRow.Cells(PortGroup.Fields.Port_Group_Name.ToString).Value = DBNull.Value
                 End If
                 newBoldFormatting = Infragistics.Win.DefaultableBoolean.True
 

@@ -112,7 +112,7 @@ Partial Public Class UniqueGridTreeController
                 ' Only the first sorted column is passed. The band's sort order is updated before
                 ' the unsaved-changes check, so it is already updated even when the sort is then
                 ' cancelled.
-                If relatedDataBand.UpdateSortOrder(e.SortedColumns(0)) Then
+                If relatedDataBand.UpdateSortOrder(e.SortedColumns(0), True) Then
 
                     '=========================================================================================
                     ' If there are any changes then cancel the sort so they can be saved before sorting occurs
@@ -891,7 +891,7 @@ Partial Public Class UniqueGridTreeController
                     ' set the value with a date of today, giving an indication that the assignment has bene deleted.  
                     'This row is not deleted as business want to analyse the historical data for this.....
                     Dim oEquipSvcAssigned As New Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem
-                    colKey = oEquipSvcAssigned.Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.DeleteDate)
+                    colKey = oEquipSvcAssigned.Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date)
                     ' This is a soft delete. Today's date, as a short date string in the current
                     ' culture, goes into the DeleteDate cell of the active row, and the row itself
                     ' stays.

@@ -403,7 +403,7 @@ Namespace ControlUtilities.GridTreeController
               ' show no message. The cell cleared is always the PortGroup GroupName column.
               If (ex.Message.Contains("constrained to be unique")) Then
                 DisplayMessage.ShowMessage("The value entered already exists.", MsgBoxStyle.Information, Nothing)
-                If Not Me.RelatedGridRow Is Nothing Then Me.RelatedGridRow.Cells(Unique.CAIRS.Common.Schema.PortGroup.Fields.GroupName.ToString).Value = DBNull.Value
+                If Not Me.RelatedGridRow Is Nothing Then Me.RelatedGridRow.Cells(Unique.CAIRS.Common.Schema.PortGroup.Fields.Port_Group_Name.ToString).Value = DBNull.Value
               End If 'constrained to be unique
               ' Bold and italic stay on while the row remains unadded, and return to Default once
               ' it is added.

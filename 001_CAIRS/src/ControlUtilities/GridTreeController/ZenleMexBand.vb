@@ -52,13 +52,13 @@ Public Class ZenleMexBand
         Select Case actionKey
             ' A full save accepts every table. The other actions accept only matching rows of the
             ' first table.
-            Case Generic.Actions.FullSaveActionKey
+            Case Me.Actions.FullSaveActionKey
                 Me.BandDataSet.AcceptChanges()
-            Case Generic.Actions.DeleteActionKey
+            Case Me.Actions.DeleteActionKey
                 Me.AcceptChangesInDatasetByRowState(DataRowState.Deleted)
-            Case Generic.Actions.ModifyActionKey
+            Case Me.Actions.ModifyActionKey
                 Me.AcceptChangesInDatasetByRowState(DataRowState.Modified)
-            Case Generic.Actions.AddActionKey
+            Case Me.Actions.AddActionKey
                 Me.AcceptChangesInDatasetByRowState(DataRowState.Added)
             Case Else
                 Throw New ArgumentException("The action key, " & actionKey & ", does not exist in the action set for this band", "actionKey")

@@ -39,8 +39,28 @@ namespace Unique.Framework.CESService
             }
         }
 
+        /// <summary>
+        /// Shortest time between two messages written by UpdateMessageIfTime.
+        /// </summary>
+        private static readonly TimeSpan MessageInterval = TimeSpan.FromSeconds(30);
+
+        /// <summary>
+        /// When the interval of UpdateMessageIfTime started (the last timed message, or the last
+        /// message written with updateCurrent).
+        /// </summary>
+        private DateTime m_lastMessageTime = DateTime.MinValue;
+
         public void UpdateMessage(string additionalInformation, NotificationLevel minimumLevel = NotificationLevel.Standard)
         {
+            UpdateMessage(additionalInformation, minimumLevel, false);
+        }
+
+        /// <param name="updateCurrent">True: this message becomes the current one, so UpdateMessageIfTime
+        /// waits a full interval before it replaces it.</param>
+        public void UpdateMessage(string additionalInformation, NotificationLevel minimumLevel, bool updateCurrent)
+        {
+            if (updateCurrent)
+                m_lastMessageTime = DateTime.Now;
             if (m_config == null || (NotificationLevel)m_config.NotificationLevel < minimumLevel)
                 return;
             var status = LoadStatus();
@@ -49,6 +69,17 @@ namespace Unique.Framework.CESService
             status.AdditionalProcessInformation = additionalInformation;
             status.StatusLastUpdatedDate = DateTime.Now;
             CommonTableQuery<DTOServiceStatus>.Update(status);
+        }
+
+        /// <summary>
+        /// Progress message of a loop: written only when MessageInterval has passed since the last
+        /// one, so a loop does not write the status row on every record.
+        /// </summary>
+        public void UpdateMessageIfTime(string additionalInformation, NotificationLevel minimumLevel = NotificationLevel.Standard)
+        {
+            if (DateTime.Now - m_lastMessageTime < MessageInterval)
+                return;
+            UpdateMessage(additionalInformation, minimumLevel, true);
         }
 
         /// <summary>

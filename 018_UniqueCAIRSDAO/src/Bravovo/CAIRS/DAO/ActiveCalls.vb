@@ -147,11 +147,11 @@ Namespace Global.Unique.CAIRS.DAO
       ' Formatting needs the filled table, so it follows DoList and stops when no rows came back.
       If Not ADOMod.IsDatasetWithRows(dsCallRecords) Then Return
 
-      Dim rCallRecord As CallRecord = m_actionClass.DisplayListForImportProject.SchemaRef
+      Dim rCallRecord As Schema.CallRecord = m_actionClass.DisplayListForImportProject.SchemaRef
       Dim dtCallRecords As DataTable = dsCallRecords.Tables(0)
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecord.Fields.UseDateTime))) = ADONet.Properties.DataFormat.DateTimeWithSeconds
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecord.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecord.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(Schema.CallRecord.Fields.UseDateTime))) = ADONet.Properties.DataFormat.DateAndTime
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(Schema.CallRecord.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(Schema.CallRecord.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
     End Sub
 
     Private Sub ListByImportProjectGrp(ByVal p_modelState As Utilities.ModelState)
@@ -161,11 +161,11 @@ Namespace Global.Unique.CAIRS.DAO
       Dim ds As DataSet = CType(p_modelState.HashTable(Utilities.BravovoArg.DataSet), DataSet)
       If Not ADOMod.IsDatasetWithRows(ds) Then Return
 
-      Dim rCallRecord As CallRecord = m_actionClass.DisplayListForImportProject.SchemaRef
+      Dim rCallRecord As Schema.CallRecord = m_actionClass.DisplayListForImportProject.SchemaRef
       Dim dt As DataTable = ds.Tables(0)
-      Common.Display.Properties.ColumnDataFormat(dt.Columns(rCallRecord.Fn(CallRecord.Fields.UseDateTime))) = ADONet.Properties.DataFormat.DateTimeWithSeconds
-      Common.Display.Properties.ColumnDataFormat(dt.Columns(rCallRecord.Fn(CallRecord.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
-      Common.Display.Properties.ColumnDataFormat(dt.Columns(rCallRecord.Fn(CallRecord.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
+      Common.Display.Properties.ColumnDataFormat(dt.Columns(rCallRecord.Fn(Schema.CallRecord.Fields.UseDateTime))) = ADONet.Properties.DataFormat.DateAndTime
+      Common.Display.Properties.ColumnDataFormat(dt.Columns(rCallRecord.Fn(Schema.CallRecord.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
+      Common.Display.Properties.ColumnDataFormat(dt.Columns(rCallRecord.Fn(Schema.CallRecord.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
     End Sub
 
 
@@ -214,7 +214,7 @@ Namespace Global.Unique.CAIRS.DAO
       ' DoList call above.
       If Not ADOMod.IsDatasetWithRows(ds) Then Return
 
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.StartTime))) = ADONet.Properties.DataFormat.DateTimeWithSeconds
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.StartTime))) = ADONet.Properties.DataFormat.DateAndTime
       Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
       Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.ChargeAmount))) = ADONet.Properties.DataFormat.Currency
       Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
@@ -443,22 +443,22 @@ Namespace Global.Unique.CAIRS.DAO
         .AddRawSQLText("UPDATE ")
         .AddRawSQLText(rCallRecord.TableName)
         .AddRawSQLText(" SET ")
-        .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.OperatingStationTollTicketNumberGUID))
+        .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.OperatingStationTollTicketNumberGUID))
         .AddRawSQLText("=NULL,")
-        .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.DirectoryCallRecordGUID))
+        .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.DirectoryCallRecordGUID))
         .AddRawSQLText("=NULL,")
-        .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.EmergencyEventGUID))
+        .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.EmergencyEventGUID))
         .AddRawSQLText("=NULL")
 
         .AddRawSQLText(" WHERE ")
-        .AddSQLExpression(rCallRecord.Fn(CallRecord.Fields.CallRecordGUID), "=", Guid.Empty, DbType.Guid)
+        .AddSQLExpression(rCallRecord.Fn(Schema.CallRecord.Fields.CallRecordGUID), "=", Guid.Empty, DbType.Guid)
 
         ' A row matching the GUID is cleared only when its RecordType is absent from the toll
         ' ticket phone-number list. Otherwise its tags are left as they are.
         .AddRawSQLText(" AND ")
-        .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.RecordType))
+        .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.RecordType))
         .AddRawSQLText(" NOT IN (SELECT ")
-        .AddRawSQLText(rPhoneRecord.Fn(TollTicketOpStationPhnNum.Fields.PhoneNumberIN))
+        .AddRawSQLText(rPhoneRecord.Fn(Schema.TollTicketOpStationPhnNum.Fields.PhoneNumberIN))
         .AddRawSQLText(" FROM ")
         .AddRawSQLText(rPhoneRecord.TableName)
         .AddRawSQLText(")")
@@ -491,7 +491,7 @@ Namespace Global.Unique.CAIRS.DAO
 
           ' Add the filters
           Dim schemaCallRecordList As New CallRecordList
-          Dim schemaCallRecord As New CallRecord
+          Dim schemaCallRecord As New Schema.CallRecord
           Dim batchCount As Integer = 0
           Dim searchGroup As New Search.Group
           Dim hasBilledRecords As Boolean = False
@@ -540,18 +540,18 @@ Namespace Global.Unique.CAIRS.DAO
         Dim commandBuilder As New DAOHelper.DAOCommandBuilder(dao)
 
         ' Define the schema
-        Dim rCallRecord As New CallRecord
+        Dim rCallRecord As New Schema.CallRecord
 
         With commandBuilder
           ' Clear the tag information for the provided records
           .AddRawSQLText("UPDATE ")
           .AddRawSQLText(rCallRecord.TableName)
           .AddRawSQLText(" SET ")
-          .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.OperatingStationTollTicketNumberGUID))
+          .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.OperatingStationTollTicketNumberGUID))
           .AddRawSQLText("=NULL,")
-          .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.DirectoryCallRecordGUID))
+          .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.DirectoryCallRecordGUID))
           .AddRawSQLText("=NULL,")
-          .AddRawSQLText(rCallRecord.Fn(CallRecord.Fields.EmergencyEventGUID))
+          .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.EmergencyEventGUID))
           .AddRawSQLText("=NULL")
 
           ' Add the filters identifying the records
@@ -580,7 +580,7 @@ Namespace Global.Unique.CAIRS.DAO
         .AddRawSQLText("SELECT " & ColumnExpr & " FROM UCE_RepriceCalls_Request")
 
         .AddRawSQLText(" WHERE ")
-        .AddSQLExpression(Schema.Fn(Schema.Fields.RequestStatus, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON), "=", requestStatus, DbType.String)
+        .AddSQLExpression(Schema.Fn(Schema.Fields.Status, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON), "=", requestStatus, DbType.String)
 
         ' Newest requests come first, so the first row read is the latest one with the given
         ' status.
@@ -608,7 +608,7 @@ Namespace Global.Unique.CAIRS.DAO
       row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.RequestParameters)) = requestParameters
       ' New requests always start as not-started. GetRepriceRequest_RequestParametersCommand
       ' filters on this status column.
-      row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.RequestStatus)) = Common.Constants.UCE_REQUEST_STATUS_NOTSTARTED
+      row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.Status)) = Common.Constants.UCE_REQUEST_STATUS_NOTSTARTED
       ' An empty or missing report key leaves ReportKey unassigned; per the summary above, that
       ' means every account with calls is repriced.
       If Not String.IsNullOrEmpty(reportKey) Then

@@ -93,7 +93,7 @@ Namespace Global.Unique.CAIRS.DAO
 
             If modState.HashTable.Contains("GUID") Then
                 ' A supplied GUID narrows the listing to that single directory number.
-                srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryNumberGUID.ToString, "=", recordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryLineGUID.ToString, "=", recordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
 
             If modState.HashTable.Contains("SearchText") Then
@@ -160,7 +160,7 @@ Namespace Global.Unique.CAIRS.DAO
 
             ' An empty GUID adds no record filter.
             If recordGuid <> Guid.Empty Then
-                srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryNumberGUID.ToString, "=", recordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryLineGUID.ToString, "=", recordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
 
             ' Free numbers are listed in ascending digit order.
@@ -204,7 +204,7 @@ Namespace Global.Unique.CAIRS.DAO
 
             ' The raw hashtable value is passed as the filter value here.
             If modState.HashTable.Contains("GUID") Then
-                srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryNumberGUID.ToString, "=", modState.HashTable("GUID"), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryLineGUID.ToString, "=", modState.HashTable("GUID"), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
 
             ' Uses the default list display. The table keeps the name the base class gives it.

@@ -36,7 +36,7 @@ Public Class LatePaymentActions
     Private Shared Function Settings() As DAOBaseHelper
         ' The list and insert/update displays share one view, and rows sort by DaysPastDue.
         Dim newSettings As New DAOBaseHelper(New Actions.LatePaymentActions, "Late Payment Actions")
-        newSettings.PrimarySortField = Common.Schema.LatePaymentActions.Fields.DaysPastDue.ToString
+        newSettings.PrimarySortField = Common.Schema.LatePaymentActions.Fields.Days_Past_Due.ToString
         newSettings.SourceSchema = New Common.Schema.LatePaymentActions
         newSettings.Displays.InsertUpdate = "LatePaymentActions.List"
         newSettings.Displays.List = "LatePaymentActions.List"
@@ -99,12 +99,12 @@ Public Class LatePaymentActions
         ' The ascending DaysPastDue order is required. The resolve search below takes the first
         ' zero-day row, and the step search stops at the first threshold above the account's days
         ' past due.
-        Dim dtLateActions As DataTable = DoSelectWithoutDisplay(schLates.TableName, , "ORDER BY " & schLates.Fn(Common.Schema.LatePaymentActions.Fields.DaysPastDue))
+        Dim dtLateActions As DataTable = DoSelectWithoutDisplay(schLates.TableName, , "ORDER BY " & schLates.Fn(Common.Schema.LatePaymentActions.Fields.Days_Past_Due))
         If Not ADOMod.IsDataTableWithRows(dtLateActions) Then
             Exit Sub
         End If
 
-        Dim intDaysColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.DaysPastDue)).Ordinal
+        Dim intDaysColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Days_Past_Due)).Ordinal
         Dim intActionColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentAction)).Ordinal
 
         Dim docLatePayment As New Document.LatePayment
@@ -119,10 +119,10 @@ Public Class LatePaymentActions
         Dim schLastAction As New Schema.View.AccountLastOverdueActionDetail
         Dim fnLastOverdueActionGuid As String = schLastAction.Fn(Schema.View.AccountLastOverdueActionDetail.Fields.LastOverdueActionGUID)
 
-        Dim intDaysPastDueColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.AccountDaysPastDue)).Ordinal
+        Dim intDaysPastDueColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.Days_Past_Due)).Ordinal
 
         Dim intAcctGuidColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.AccountGUID)).Ordinal
-        Dim intAcctNumColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.AccountNumber)).Ordinal
+        Dim intAcctNumColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.Account_Number)).Ordinal
 
         Using log As New Common.Helpers.DAOCore.Log.ServiceLogHelper(p_modelState, dt.Rows.Count, True)
 
@@ -353,8 +353,8 @@ Public Class LatePaymentActions
         ' The subscriber fields come from the subscriber row currently held by the document.
         With docLatePayment.FieldSubcriber
             '   Subscriber ID
-            ManageOverdueAccounts__GenerateWorkOrder_AddModelItem(modelCreate, schWorkOrders.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberID),
-                                                                  .RelatedDataRow, .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.SubscriberID))
+            ManageOverdueAccounts__GenerateWorkOrder_AddModelItem(modelCreate, schWorkOrders.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberGUID),
+                                                                  .RelatedDataRow, .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.Subscriber_Id))
 
             '   Subscriber guid
             ManageOverdueAccounts__GenerateWorkOrder_AddModelItem(modelCreate, schWorkOrders.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberGUID),
@@ -362,7 +362,7 @@ Public Class LatePaymentActions
 
             '   Subscriber first name
             ManageOverdueAccounts__GenerateWorkOrder_AddModelItem(modelCreate, schWorkOrders.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberFirstName),
-                                                                  .RelatedDataRow, .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.FirstName))
+                                                                  .RelatedDataRow, .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.First_Name))
         End With
 
         '   Account guid
@@ -414,7 +414,7 @@ Public Class LatePaymentActions
             noticeSubject = "Wage garnishment notice"
             If forCommandingOfficer = True Then
                 With docLatePayment.FieldAccount
-                    Dim acctNumber As String = .RelatedDataRow.Item(.SchAccount.Fn(Common.Schema.View.AccountDaysPastDue.Fields.AccountNumber)).ToString
+                    Dim acctNumber As String = .RelatedDataRow.Item(.SchAccount.Fn(Common.Schema.View.AccountDaysPastDue.Fields.Account_Number)).ToString
                     noticeBody = "Due to account delinquency, the wages of the individual responsible for account, " & acctNumber & " need to be garnished."
                 End With
             Else
@@ -488,7 +488,7 @@ Public Class LatePaymentActions
                     '   No owning individual
                 Else
                     With docLatePayment.FieldAccount
-                        Dim fieldOwner As String = .SchAccount.Fn(Common.Schema.View.AccountDaysPastDue.Fields.AccountNumber)
+                        Dim fieldOwner As String = .SchAccount.Fn(Common.Schema.View.AccountDaysPastDue.Fields.Account_Number)
                         If Not .RelatedDataRow Is Nothing Then
                             owningIndividualName = .RelatedDataRow(fieldOwner).ToString
                         End If
@@ -574,7 +574,7 @@ Public Class LatePaymentActions
 
                     If Not docLatePayment Is Nothing AndAlso Not docLatePayment.FieldSubcriber Is Nothing Then
                         With docLatePayment.FieldSubcriber
-                            Dim fieldEmail As String = .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.IndividualsEmailAddress)
+                            Dim fieldEmail As String = .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.Email_Address)
                             If Not .RelatedDataRow Is Nothing Then
                                 emailAddress = .RelatedDataRow(fieldEmail).ToString
                             End If
@@ -613,7 +613,7 @@ Public Class LatePaymentActions
         ' An empty subject falls back to the notice name.
         If emailSubject = String.Empty Then
             '   The subject is null.  Use the name.
-            emailSubject = CStr(drEmail.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.LatePaymentNoticeName)))
+            emailSubject = CStr(drEmail.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.Notice_Name)))
         End If
 
         Return emailSubject

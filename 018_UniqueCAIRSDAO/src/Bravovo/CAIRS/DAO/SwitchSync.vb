@@ -86,7 +86,7 @@ Partial Public Class SwitchSync
             ' are deleted.
             If lData_Switch.Rows.Count > 0 Then
                 Dim drSwitch As DataRow = lData_Switch.Rows(0)
-                l_Switch_Type = CType(drSwitch.Item(lWhatYouSeeData_Switch.Fn(Common.Schema.Switch.Fields.Type, False)), Byte)
+                l_Switch_Type = CType(drSwitch.Item(lWhatYouSeeData_Switch.Fn(Common.Schema.Switch.Fields.Switch_Type, False)), Byte)
             Else
                 p_modelState.HashTable.Item("ErrorMsg") = "Switch not found."
                 Throw New UniqueException("Switch not found.")
@@ -262,7 +262,7 @@ Partial Public Class SwitchSync
                             Else
                                 Do_EWSD_PerformSetDeviceSync_CompareTables_NewRecord(dtr_NewRecord, l_Equipment_No, l_Card_Type, l_Ext_Name, l_Floor_GUID, l_Floor_Name_difference, l_Set_Name, l_STN, l_CallAppNum, "", Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, "", l_PickupGroup, "", "", 0, l_Ring_Type, 0, SwitchDataStatus.Exist_In_Cairs_Only, True, False, False)
                             End If
-                            dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Status_Message, False)) = "Entire record does not exist in Switch"
+                            dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Notes, False)) = "Entire record does not exist in Switch"
                             dtSwitchSyncData_SetDevice_Blank.Rows.Add(dtr_NewRecord)
                             l_Unmatched_Records = l_Unmatched_Records + 1
                         End If
@@ -275,7 +275,7 @@ Partial Public Class SwitchSync
                         Else
                             Do_EWSD_PerformSetDeviceSync_CompareTables_NewRecord(dtr_NewRecord, l_Equipment_No, l_Card_Type, l_Ext_Name, l_Floor_GUID, l_Floor_Name_difference, l_Set_Name, l_STN, l_CallAppNum, "", Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, "", l_PickupGroup, "", "", 0, l_Ring_Type, 0, SwitchDataStatus.Exist_In_Cairs_Only, True, False, False)
                         End If
-                        dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Status_Message, False)) = "Entire record does not exist in Switch"
+                        dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Notes, False)) = "Entire record does not exist in Switch"
                         dtSwitchSyncData_SetDevice_Blank.Rows.Add(dtr_NewRecord)
                         l_Unmatched_Records = l_Unmatched_Records + 1
                     End If
@@ -569,7 +569,7 @@ Partial Public Class SwitchSync
                             ' here. A match is always saved with an empty message.
                             If CairsData_Status = SwitchDataStatus.Data_Match Then l_Comment = ""
 
-                            dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Status_Message, False)) = l_Comment
+                            dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Notes, False)) = l_Comment
                             dtSwitchSyncData_SetDevice_Blank.Rows.Add(dtr_NewRecord)
 
                             ' Only mismatches are counted here. The unmatched CAIRS rows were
@@ -587,7 +587,7 @@ Partial Public Class SwitchSync
                                 Do_EWSD_PerformSetDeviceSync_CompareTables_NewRecord(dtr_NewRecord, l_Switch_TN, l_CardTypeOrder, l_Switch_Port_Name, Guid.Empty, Guid.Empty, l_Switch_Set_Name, l_SWU, l_Switch_CallAppNum, "", Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, "", l_Switch_PickupGroup, "", "", 0, l_Switch_Ring_Type, 0, SwitchDataStatus.Exist_In_Switch_Only, False, False, False)
                             End If
 
-                            dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Status_Message, False)) = "Entire record does not exist in Cairs"
+                            dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Notes, False)) = "Entire record does not exist in Cairs"
 
                             dtSwitchSyncData_SetDevice_Blank.Rows.Add(dtr_NewRecord)
                             l_Unmatched_Records = l_Unmatched_Records + 1
@@ -602,7 +602,7 @@ Partial Public Class SwitchSync
                         Else
                             Do_EWSD_PerformSetDeviceSync_CompareTables_NewRecord(dtr_NewRecord, l_Switch_TN, l_CardTypeOrder, l_Switch_Port_Name, Guid.Empty, Guid.Empty, l_Switch_Set_Name, l_SWU, l_Switch_CallAppNum, "", Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, Guid.Empty, "", l_Switch_PickupGroup, "", "", 0, l_Switch_Ring_Type, 0, SwitchDataStatus.Exist_In_Switch_Only, False, False, False)
                         End If
-                        dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Status_Message, False)) = "Entire record does not exist in Cairs"
+                        dtr_NewRecord.Item(lData_SwitchSyncData_SetDevice.Fn(SwitchSync_EWSD_SetDevice.Fields.Notes, False)) = "Entire record does not exist in Cairs"
 
                         dtSwitchSyncData_SetDevice_Blank.Rows.Add(dtr_NewRecord)
                         l_Unmatched_Records = l_Unmatched_Records + 1

@@ -78,6 +78,14 @@ namespace Unique.DTO.Table.Switch
 		AVAYA_9600_SERIES				= 23,
 		avaya_cm_3Digit					= 24,
 		avaya_cm_4Digit					= 25,
-		caltetix_univerge_sv9100		= 26
+		caltetix_univerge_sv9100		= 26,
+		// Named by 018 Switch (the scriptable switch types), SwitchReports and TdmToVoipProjectItems;
+		// no stored value shown anywhere: the next free values.
+		AGS								= 27,
+		CO								= 28,
+		TX								= 29,
+		SoftSwitch						= 30,
+		CS2000							= 31,
+		CiscoVG248						= 32
 	}
 }

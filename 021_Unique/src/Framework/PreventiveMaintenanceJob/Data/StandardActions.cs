@@ -9,6 +9,18 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
     public class StandardActions
     {
         /// <summary>
+        /// Loads the pending completed-job notifications into the model state (see
+        /// CheckNotificationModelHelper).
+        /// </summary>
+        public static void CheckForNotifications(ModelState p_modelState)
+        {
+            using (NotificationCheckManager manager = new NotificationCheckManager())
+            {
+                manager.DoCheck(p_modelState);
+            }
+        }
+
+        /// <summary>
         /// Clears the completed-job notification of the job whose GUID the model state holds
         /// under "GUID".
         /// </summary>

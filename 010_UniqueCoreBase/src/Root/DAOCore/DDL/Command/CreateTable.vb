@@ -60,7 +60,7 @@ Public Class CreateTable
     End Sub
 
     ''' <summary>
-    ''' TableName is inserted verbatim. Column definitions follow the order of dtCreate.Columns and
+    ''' TableName is written in brackets (016 has a table "Switch Cards"). Column definitions follow the order of dtCreate.Columns and
     ''' are requested with False, as in AddMissingColumn, so columns added later are declared the
     ''' same way. A DataTable with no columns gives "CREATE TABLE x ()", which the server rejects;
     ''' this surfaces as a DataException.
@@ -72,7 +72,7 @@ Public Class CreateTable
         cb = CreateBuilder()
 
         cb.AddRawSQLText("CREATE TABLE ")
-        cb.AddRawSQLText(dtCreate.TableName)
+        cb.AddRawSQLText("[" & dtCreate.TableName.Replace("]", "]]") & "]")
         cb.AddRawSQLText(" (")
 
         bAddComma = False

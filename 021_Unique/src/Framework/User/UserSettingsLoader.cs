@@ -1,0 +1,38 @@
+using System;
+using System.Collections.Generic;
+using Unique.Lib.Model.Display;
+
+namespace Unique.Framework.User
+{
+    /// <summary>
+    /// The UserSettings rows of one user, as the server hands them to the client at sign-in.
+    /// </summary>
+    [Serializable]
+    public class UserSettingsModel
+    {
+        public UserSettingsModel(Guid userGuid, List<DTO.Table.UserSettings.DTOBasic> settings)
+        {
+            UserGUID = userGuid;
+            Settings = settings ?? new List<DTO.Table.UserSettings.DTOBasic>();
+        }
+
+        public Guid UserGUID { get; private set; }
+
+        /// <summary>Every stored setting of the user, one row per setting name.</summary>
+        public List<DTO.Table.UserSettings.DTOBasic> Settings { get; private set; }
+    }
+
+    /// <summary>
+    /// Reads a user's settings from the UserSettings table.
+    /// </summary>
+    public static class UserSettingsLoader
+    {
+        /// <summary>All settings rows of the user, in every category.</summary>
+        public static UserSettingsModel LoadAll(Guid userGuid)
+        {
+            List<DTO.Table.UserSettings.DTOBasic> rows = CairsSqlServerDB.Record<DTO.Table.UserSettings.DTOBasic>.FetchSimple(
+                "WHERE " + DTO.Table.UserSettings.SchemaDef.FdUserGUID + " = @0", userGuid);
+            return new UserSettingsModel(userGuid, rows);
+        }
+    }
+}
