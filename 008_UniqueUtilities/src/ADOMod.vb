@@ -70,15 +70,16 @@ Public Class ADOMod
         ClusteringOption
         FileGroup
         CustomIndexFieldList
-        AllowIndex
-        AllowPrimaryKey
-        AllowDuplicates
-        AllowDBNNull
+        AllowDuplicates = 8
+        AllowDBNNull = 9
         ' Other names the code uses for the same keys.
         ClusterType = ClusteringOption
         FileGroupName = FileGroup
         INCLUDECOLUMNS = IncludeFields
         INDEX_COLUMNS = CustomIndexFieldList
+        ' 010 TableCreation reads these two and passes them to AddUniqueConstraint.Add as isUnique and IndexNulls.
+        AllowIndex = IsUnique
+        AllowPrimaryKey = IndexNulls
     End Enum
 
     Public Interface ISQLBuilder

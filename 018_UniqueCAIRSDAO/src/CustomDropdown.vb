@@ -100,7 +100,7 @@ Public Class CustomDropdown
         sqlCommand.AddRawSQLText("SELECT * FROM " & lSchema.TableName)
         sqlCommand.AddRawSQLText(" WHERE ")
         sqlCommand.AddSQLExpression(lSchema.Fn(CustomDropdownFieldValues.Fields.CustomDropdownMainGUID), "=", DropdownGUID, DbType.Guid)
-        sqlCommand.AddRawSQLText(" ORDER BY " & lSchema.Fn(CustomDropdownFieldValues.Fields.FieldName))
+        sqlCommand.AddRawSQLText(" ORDER BY " & lSchema.Fn(CustomDropdownFieldValues.Fields.Sort))
 
         ds = daoH.DB.ExecuteDataSet(sqlCommand.BuildDbCommand)
 
@@ -120,12 +120,12 @@ Public Class CustomDropdown
         ' ValueKEY and DataVALUE both come from FieldValue, so the stored value serves as both
         ' the key and the shown text.
         bSelect.AddRawSQLText("SELECT " & CustomDropdownFieldValues.Fields.Value.ToString & " as ValueKEY, ")
-        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.Value.ToString & " as DataVALUE," & CustomDropdownFieldValues.Fields.FieldDescription.ToString)
+        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.Value.ToString & " as DataVALUE," & CustomDropdownFieldValues.Fields.Notes.ToString)
         bSelect.AddRawSQLText(" FROM CustomDropdownFieldValues")
         bSelect.AddRawSQLText(" WHERE ")
         bSelect.AddSQLExpression(CustomDropdownFieldValues.Fields.CustomDropdownMainGUID.ToString, "=", dropdownGuid, DbType.Guid)
         bSelect.AddRawSQLText(" ORDER BY ")
-        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.FieldName.ToString)
+        bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.Sort.ToString)
         bSelect.AddCommaToSQLText()
         bSelect.AddRawSQLText(CustomDropdownFieldValues.Fields.Value.ToString)
 
@@ -174,7 +174,7 @@ Public Class CustomDropdown
             End If
             'lets add a dummy entry that contains just the fieldname and any existing dropdown values will stay the same
             row = table.NewRow
-            row(schema.Fn(CustomDropdownField.Fields.CustomDropdownFieldGUID)) = Guid.NewGuid
+            row(schema.Fn(CustomDropdownField.Fields.GUID)) = Guid.NewGuid
             row(schema.Fn(CustomDropdownField.Fields.Field_Name)) = fieldName
             table.Rows.Add(row)
             ' Zero rows written means the new GUID was never stored, so throwing here stops
@@ -185,7 +185,7 @@ Public Class CustomDropdown
         Else
             row = table.Rows(0)
         End If
-        Return CType(row(schema.Fn(CustomDropdownField.Fields.CustomDropdownFieldGUID)), Guid)
+        Return CType(row(schema.Fn(CustomDropdownField.Fields.GUID)), Guid)
     End Function
 
 End Class

@@ -853,7 +853,7 @@ Public Class DropDowns
                Return False
            End If
 
-           If filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.NoFilter Then
+           If filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.Custom_Use_Only Then
                Return False
            End If
 
@@ -865,8 +865,8 @@ Public Class DropDowns
 
            ' The two combined "And_WillShow" types join filter fields with AND; every other type
            ' joins them with OR.
-           If filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.And_WillShow_Equals_Null_OrAnd_WillShow_ValueIfRecordExists OrElse
-                   filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.And_WillShow_OrEquals_Null_Or_WillShow_ValueIfRecordExists Then
+           If filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent OrElse
+                   filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired Then
                strAndOr = " AND "
            Else
                strAndOr = " OR "
@@ -908,7 +908,7 @@ Public Class DropDowns
                    ' A null source value, or the Equals_Null type, matches dropdown rows whose
                    ' field is NULL. A non-null value also matches on equality, joined by " or ",
                    ' giving for example "Col IS NULL  or Col=<value>".
-                   If colValue Is DBNull.Value OrElse filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.And_WillShow_Equals_Null_OrAnd_WillShow_ValueIfRecordExists Then
+                   If colValue Is DBNull.Value OrElse filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.AllFieldsPresent Then
                        sqlBuilder.AddRawSQLText(ddListFieldName & " IS NULL ")
                        AndOrHasbeenUsed = True
                    End If
@@ -923,8 +923,8 @@ Public Class DropDowns
                    End If
                    coListChanged = True
                Else
-                   If filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.And_WillShow_OrEquals_Null_Or_WillShow_ValueIfRecordExists OrElse
-                      filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.And_WillShow_ValueIfRecordExists_AndOr_Equals_Null_OrAnd_WillShow_ValueIfRecordExists Then
+                   If filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.AllFieldsRequired OrElse
+                      filter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.EitherOrFieldsRequired Then
                        Throw New InvalidOperationException("Missing required field " & ddListFieldName & " to build the drop-down")
                    End If
                End If

@@ -139,14 +139,14 @@ Public Class EmailSend
         Dim sqlcmd As System.Data.Common.DbCommand
         Dim s As New Common.Schema.SystemSettings()
         Dim conn As System.Data.Common.DbConnection = helper.DB.CreateConnection
-        Dim CONFIG_NAME_COLUMN As String = s.Fn(s.F.Config_Item_Name)
-        Dim CONFIG_VALUE_COLUMN As String = s.Fn(s.F.Config_Item_Value)
+        Dim CONFIG_NAME_COLUMN As String = s.Fn(Common.Schema.SystemSettings.Fields.Setting_Name)
+        Dim CONFIG_VALUE_COLUMN As String = s.Fn(Common.Schema.SystemSettings.Fields.Setting_Value)
 
         builder.AddRawSQLText("SELECT * From " & s.TableName & " ")
         builder.AddRawSQLText("WHERE ")
         ' Only setting rows whose grouping is "EMail" are read. Names not matched below are
         ' ignored, and unset items keep their defaults.
-        builder.AddSQLExpression(s.Fn(s.F.Field_Grouping), "=", "EMail", DbType.String)
+        builder.AddSQLExpression(s.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "EMail", DbType.String)
         sqlcmd = builder.BuildDbCommand()
 
         Dim ret As New DataSet
@@ -668,23 +668,23 @@ Public Class EmailSend
         row = dt.NewRow()
         GuidID = Guid.NewGuid()
 
-        row(schema.Fn(schema.F.Email_Date)) = DateTime.Now
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Error_Date)) = DateTime.Now
 
-        row(schema.Fn(schema.F.First_Failure_Exception)) = StringManip.StringToDbObject(es)
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Error_Details)) = StringManip.StringToDbObject(es)
 
-        row(schema.Fn(schema.F.First_Failure_Message)) = StringManip.StringToDbObject(em)
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Error_Message)) = StringManip.StringToDbObject(em)
 
-        row(schema.Fn(schema.F.ID)) = GuidID
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.GUID)) = GuidID
 
-        row(schema.Fn(schema.F.Message_Body)) = StringManip.StringToDbObject(emailBody)
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Message_Body)) = StringManip.StringToDbObject(emailBody)
 
 
-        row(schema.Fn(schema.F.SendTo_Address)) = StringManip.StringToDbObject(toAddresses)
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Send_To)) = StringManip.StringToDbObject(toAddresses)
 
-        row(schema.Fn(schema.F.Subject)) = StringManip.StringToDbObject(emailSubject)
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Subject)) = StringManip.StringToDbObject(emailSubject)
 
-        row(schema.Fn(schema.F.Email_Resend_Status)) = Common.Schema.EmailLogging.Email_Resend_Status.Not_Sent
-        row(schema.Fn(schema.F.SendFrom_Address)) = StringManip.StringToDbObject(fromEmailAddress)
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Resend_Status)) = DTO.Table.EmailLogging.EmailResendStatus.Not_Resent
+        row(schema.Fn(Common.Schema.EmailLogging.Fields.Sent_From)) = StringManip.StringToDbObject(fromEmailAddress)
 
         dt.Rows.Add(row)
 
@@ -701,13 +701,13 @@ Public Class EmailSend
 
             For Each attachment In Me.m_lstAttachment
                 attachmentRow = dtAttach.NewRow()
-                attachmentRow(attachmentScheme.Fn(attachmentScheme.F.ID)) = Guid.NewGuid
-                attachmentRow(attachmentScheme.Fn(attachmentScheme.F.EmailLogging_ID)) = GuidID
-                attachmentRow(attachmentScheme.Fn(attachmentScheme.F.FileName)) = attachment.FileName
-                attachmentRow(attachmentScheme.Fn(attachmentScheme.F.FileAttachment)) = attachment.FileBytes
+                attachmentRow(attachmentScheme.Fn(Common.Schema.EmailAttachment.Fields.GUID)) = Guid.NewGuid
+                attachmentRow(attachmentScheme.Fn(Common.Schema.EmailAttachment.Fields.EmailLogGuid)) = GuidID
+                attachmentRow(attachmentScheme.Fn(Common.Schema.EmailAttachment.Fields.File_Name)) = attachment.FileName
+                attachmentRow(attachmentScheme.Fn(Common.Schema.EmailAttachment.Fields.AttachmentBytes)) = attachment.FileBytes
                 ' Size comes from a freshly created attachment. For a path-only attachment this
                 ' opens the file, and FileBytes stored above is Nothing.
-                attachmentRow(attachmentScheme.Fn(attachmentScheme.F.FileSize)) = attachment.CreateAttachment.ContentStream.Length
+                attachmentRow(attachmentScheme.Fn(Common.Schema.EmailAttachment.Fields.File_Size)) = attachment.CreateAttachment.ContentStream.Length
 
 
                 dtAttach.Rows.Add(attachmentRow)

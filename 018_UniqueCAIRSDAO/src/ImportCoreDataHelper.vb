@@ -549,7 +549,7 @@ Public Class ImportCoreDataHelper
         Return False
       End If
 
-      For Each field As Unique.Utilities.DBField In respectiveSchema.DBFields
+      For Each field As Unique.Utilities.DBField In DirectCast(respectiveSchema, IClsDataDefinition).DataFields
         If field.PermName = cairsColumn.ColumnName Then
           ' Empty and Null defaults give nothing to write, so the column stays unfixed.
           If Not field.FieldDefaultValue = Unique.Utilities.DbFieldDefault.Empty AndAlso Not field.FieldDefaultValue = Unique.Utilities.DbFieldDefault.Null Then

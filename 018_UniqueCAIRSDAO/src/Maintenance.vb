@@ -236,7 +236,7 @@ Public Class Maintenance
     End Sub
 
     Private Sub DoFailureNotificationCheck(p_modelState As ModelState)
-        Dim notification As Common.Helpers.Admin.LogFailureNotification = Logger.GetFailureNotificationFromCache()
+        Dim notification As Common.Helpers.Admin.LogFailureNotification = Common.Helpers.Admin.Logger.GetFailureNotificationFromCache()
         If notification Is Nothing Then Return
 
         p_modelState.HashTable("ErrorMsg") = "The user activity logging process is failing.  User activity is not being logged in to history." &

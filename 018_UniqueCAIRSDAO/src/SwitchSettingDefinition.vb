@@ -200,7 +200,7 @@ Public Class SwitchSettingDefinition
             Else
                 'Get all Switch correspond with Version of Switch Setting Definition
                 Dim switchVersionPriority As Integer = CType(versionObject.ToString, Integer)
-                dr_s = ds_Switch.Tables(0).Select(Common.Schema.Switch.Fields.SwitchVersionNumber.ToString & " = " & switchVersionPriority)
+                dr_s = ds_Switch.Tables(0).Select(Common.Schema.Switch.Fields.Switch_Type.ToString & " = " & switchVersionPriority)
             End If
             ' A definition that matches no switch produces no row.
             If dr_s.Length > 0 Then

@@ -230,6 +230,21 @@ BEGIN
   DROP VIEW pg_temp.tds_computed;
   EXECUTE format('ALTER TABLE %s ADD COLUMN %s %s GENERATED ALWAYS AS (%s) STORED', tbl, col, CASE WHEN t = 'unknown' THEN 'text' ELSE t END, expr);
 END $$;
+-- CREATE INDEX on a view goes on the table the view reads (its unique keys then ignore NULLs, as PostgreSQL's do)
+CREATE OR REPLACE FUNCTION sys.tds_create_index(tbl text, create_sql text) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE r regclass := to_regclass(tbl); base regclass; n integer;
+BEGIN
+  IF r IS NOT NULL AND (SELECT relkind FROM pg_class WHERE oid = r) = 'v' THEN
+    SELECT count(DISTINCT d.refobjid), min(d.refobjid::regclass::text)::regclass INTO n, base
+      FROM pg_rewrite w JOIN pg_depend d ON d.objid = w.oid AND d.classid = 'pg_rewrite'::regclass AND d.refclassid = 'pg_class'::regclass
+      WHERE w.ev_class = r AND d.refobjid <> r;
+    IF n = 1 THEN
+      EXECUTE regexp_replace(create_sql, '\mON\s+' || regexp_replace(tbl, '([^A-Za-z0-9_])', '\\\1', 'g'), 'ON ' || base::text, 'i');
+      RETURN;
+    END IF;
+  END IF;
+  EXECUTE create_sql;
+END $$;
 -- DROP TABLE as SQL Server does it: views that read the table go, a table that foreign keys reference stays
 CREATE OR REPLACE FUNCTION sys.tds_drop_table(tbl text, if_exists boolean) RETURNS void LANGUAGE plpgsql AS $$
 DECLARE r regclass := to_regclass(tbl);

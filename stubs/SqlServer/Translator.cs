@@ -234,6 +234,13 @@ namespace SqlServerStandIn
                             block6.Steps.Add(new SqlStep { Sql = "SELECT sys.tds_drop_table(" + Lit(Emit(o)) + ", " + (dt.IsIfExists ? "true" : "false") + ")", Silent = true });
                         return block6;
                     }
+                case CreateIndexStatement ci:
+                    {
+                        // SQL Server indexes a (schema bound) view, as the product does for unique keys that ignore NULLs;
+                        // PostgreSQL can't: sys.tds_create_index puts such an index on the view's one base table
+                        Walk(ci);
+                        return new SqlStep { Sql = "SELECT sys.tds_create_index(" + Lit(Emit(ci.OnName)) + ", " + Lit(Emit(ci)) + ")", Silent = true };
+                    }
                 case DropIndexStatement di:
                     Walk(di);
                     return new SqlStep { Sql = "DROP INDEX " + (di.IsIfExists ? "IF EXISTS " : "") + string.Join(", ", di.DropIndexClauses.OfType<DropIndexClause>().Select(c => Ident(c.Index.Value))) };

@@ -90,7 +90,7 @@ Namespace Root.DAOCore.DDL.Command
           CreatePrimaryKey(sqlBuilder, cnsUnique, clusterOption)
         Else
           sqlBuilder.AddRawSQLText("ALTER TABLE ")
-          sqlBuilder.AddRawSQLText(cnsUnique.Table.TableName)
+          sqlBuilder.AddRawSQLText("[" & cnsUnique.Table.TableName & "]")
           sqlBuilder.AddRawSQLText(" ADD CONSTRAINT ")
           sqlBuilder.AddRawSQLText(SQLFn(cnsUnique.ConstraintName, "", True))
           sqlBuilder.AddRawSQLText(" UNIQUE ")
@@ -138,7 +138,7 @@ Namespace Root.DAOCore.DDL.Command
       sqlBuilder.AddRawSQLText("INDEX ")
       sqlBuilder.AddRawSQLText(SQLFn(cnsUnique.ConstraintName, "", True))
       sqlBuilder.AddRawSQLText(" ON ")
-      sqlBuilder.AddRawSQLText(cnsUnique.Table.TableName)
+      sqlBuilder.AddRawSQLText("[" & cnsUnique.Table.TableName & "]")
 
     End Sub
 
@@ -171,7 +171,7 @@ Namespace Root.DAOCore.DDL.Command
         cmdCreateIndex.AddRawSQLText("CREATE INDEX ")
         cmdCreateIndex.AddRawSQLText(SQLFn(indexName, "", True))
         cmdCreateIndex.AddRawSQLText(" ON ")
-        cmdCreateIndex.AddRawSQLText(cnsUnique.Table.TableName)
+        cmdCreateIndex.AddRawSQLText("[" & cnsUnique.Table.TableName & "]")
         AddFields(cmdCreateIndex, cnsUnique)
 
         ExecuteCommand(cmdCreateIndex.BuildDbCommand(True), cnsUnique)
@@ -249,7 +249,7 @@ Namespace Root.DAOCore.DDL.Command
                                  ByVal cnsUnique As UniqueConstraint,
                                  ByVal clusterOption As ADOMod.ClusterType)
       sqlBuilder.AddRawSQLText("ALTER TABLE ")
-      sqlBuilder.AddRawSQLText(cnsUnique.Table.TableName)
+      sqlBuilder.AddRawSQLText("[" & cnsUnique.Table.TableName & "]")
       sqlBuilder.AddRawSQLText(" ADD CONSTRAINT ")
       sqlBuilder.AddRawSQLText(SQLFn(cnsUnique.ConstraintName, "", True))
       sqlBuilder.AddRawSQLText(" PRIMARY KEY ")
@@ -376,7 +376,7 @@ Namespace Root.DAOCore.DDL.Command
       cmdAddForeignKey = CreateBuilder()
 
       cmdAddForeignKey.AddRawSQLText("ALTER TABLE ")
-      cmdAddForeignKey.AddRawSQLText(cnsForeign.Table.TableName)
+      cmdAddForeignKey.AddRawSQLText("[" & cnsForeign.Table.TableName & "]")
       ' WITH NOCHECK skips checking the existing rows against the new key.
       If (withNoCheck = True) Then
         cmdAddForeignKey.AddRawSQLText(" With NOCHECK ")
@@ -399,7 +399,7 @@ Namespace Root.DAOCore.DDL.Command
       cmdAddForeignKey.AddRawSQLText(")")
 
       cmdAddForeignKey.AddRawSQLText(" REFERENCES ")
-      cmdAddForeignKey.AddRawSQLText(cnsForeign.RelatedTable.TableName)
+      cmdAddForeignKey.AddRawSQLText("[" & cnsForeign.RelatedTable.TableName & "]")
       cmdAddForeignKey.AddRawSQLText(" (")
       ' Related columns are paired with the child columns by position, so both arrays must list
       ' the columns in matching order.
