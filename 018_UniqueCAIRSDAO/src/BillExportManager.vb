@@ -94,7 +94,7 @@ Partial Class BillExecution
                 myBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(mySchema.TableName,
                                                             mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.CallTypeGUID),
                                                             myCallType.TableName,
-                                                            myCallType.Fn(Schema.UCE_CallTypes.Fields.GUID)))
+                                                            myCallType.Fn(Schema.UCE_CallTypes.Fields.GUID), True))
 
                 myBuilder.AddRawSQLText(" WHERE ")
                 myBuilder.AddSQLExpression(mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID, True),
@@ -144,7 +144,7 @@ Partial Class BillExecution
                 myBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(mySchema.TableName,
                                                             mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.CallTypeGUID),
                                                             myCallType.TableName,
-                                                            myCallType.Fn(Schema.UCE_CallTypes.Fields.GUID)))
+                                                            myCallType.Fn(Schema.UCE_CallTypes.Fields.GUID), True))
 
                 myBuilder.AddRawSQLText(" WHERE ")
                 myBuilder.AddSQLExpression(mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID, True),

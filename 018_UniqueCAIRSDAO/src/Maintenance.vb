@@ -412,7 +412,7 @@ Public Class Maintenance
         sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.Account_Number, True))
 
         sqlBuilder.AddRawSQLText(" FROM ")
-        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID), schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.OrgGUID)))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schOrg.TableName, schOrg.Fn(OrgData.Fields.GUID), schAccount.ViewName, schAccount.Fn(View.BaseAccountConsolidation.Fields.OrgGUID), True))
 
         If Not m_UserPrivs.SupervisingManagerGUID Is Nothing AndAlso m_UserPrivs.SupervisingManagerGUID = Global.System.Guid.Empty Then
             sqlBuilder.AddRawSQLText(" WHERE ")
@@ -1331,7 +1331,7 @@ Public Class Maintenance
         sqlBuilder.AddRawSQLText(" AS ")
         sqlBuilder.AddRawSQLText(schSite.Fn(Schema.Site.Fields.Site_Code))
         sqlBuilder.AddRawSQLText(" FROM ")
-        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schView.ViewName, schView.FnAdditional(View.ViewSiteAssociation.AdditionalFields.SiteGUID), schSite.TableName, schSite.Fn(Schema.Site.Fields.GUID)))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schView.ViewName, schView.FnAdditional(View.ViewSiteAssociation.AdditionalFields.SiteGUID), schSite.TableName, schSite.Fn(Schema.Site.Fields.GUID), True))
 
         If Not m_UserPrivs.IsSystemAdministrator Then
             Dim switchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)

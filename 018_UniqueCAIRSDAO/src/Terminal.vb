@@ -365,7 +365,7 @@ Public Class TerminalConnection
         cb.AddRawSQLText(schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.Name, True))
         cb.AddRawSQLText(" FROM ")
         cb.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schemaCG.TableName, schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID),
-                                               schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection)))
+                                               schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection), True))
         cb.AddRawSQLText(" WHERE ")
         cb.AddSQLExpression(schemaTC.Fn(Common.Schema.TerminalConnection.Fields.TerminalGUID), "=",
                             terminalGuid, DbType.Guid)
