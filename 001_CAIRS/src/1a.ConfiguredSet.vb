@@ -264,7 +264,7 @@ Public Class ConfiguredSet5ESS : Inherits ConfiguredSetDevice
         ' These fields are appended after the base fields, so they appear only on 5ESS sets.
         fieldList.Add(DirectoryLineProperties.Fields.AtUnits.ToString)
         fieldList.Add(DirectoryLineProperties.Fields.TeN.ToString)
-        fieldList.Add(DirectoryLineProperties.Fields.ClassOfService.ToString)
+        fieldList.Add(DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
         fieldList.Add(DirectoryLineProperties.Fields.Remarks.ToString)
         fieldList.Add(FEATURES)
         fieldList.Add(CallPickUpGroupMember.Fields.PickupNumber.ToString)

@@ -81,7 +81,7 @@ Public Class AccountBillDetailControl
         Public Overrides Function ToString() As String
             ' BilledFromDate and BilledToDate must be non-null, or CDate throws. The text follows
             ' the current culture.
-            Return CDate(Me(BilledHistory.Fields.BilledFromDate)).Date.ToString & " to " & CDate(Me(BilledHistory.Fields.BilledToDate)).Date.ToString
+            Return CDate(Me(BilledHistory.Fields.Bill_From_Date)).Date.ToString & " to " & CDate(Me(BilledHistory.Fields.Bill_To_Date)).Date.ToString
         End Function
         Public ReadOnly Property GuidFieldValue() As Guid
             Get
@@ -365,7 +365,7 @@ Public Class AccountBillDetailControl
         If bandBySearch IsNot Nothing AndAlso bandBySearch.Columns.Count = 0 Then Exit Sub
         If bandByParent Is Nothing OrElse bandByParent.Columns.Count = 0 Then Exit Sub
 
-        Dim TimeFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.CallTime.ToString
+        Dim TimeFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Call_Time.ToString
         ' "t" is the .NET short-time format and "n" a number with group separators, both following
         ' the current culture.
         If bandByParent.Columns.Exists(TimeFieldName) Then bandByParent.Columns(TimeFieldName).Format = "t"
@@ -451,7 +451,7 @@ Public Class AccountBillDetailControl
         ' formatted.
         If HelperGroup.GridBand Is Nothing OrElse HelperGroup.GridBand.Columns.Count = 0 Then Exit Sub
 
-        Dim TimeFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.CallTime.ToString
+        Dim TimeFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Call_Time.ToString
         If HelperGroup.GridBand.Columns.Exists(TimeFieldName) Then HelperGroup.GridBand.Columns(TimeFieldName).Format = "t"
 
         Dim RunFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.TotalHours.ToString
@@ -561,7 +561,7 @@ Public Class AccountBillDetailControl
             m_selectedBillHistory = CType(objTemp, BillHistoryComboItem)
 
             ' ToString turns a database null into an empty label.
-            lblShowBilledDate.Text = m_selectedBillHistory.FieldValue(BilledHistory.Fields.BilledDate).ToString()
+            lblShowBilledDate.Text = m_selectedBillHistory.FieldValue(BilledHistory.Fields.Billed_Date).ToString()
 
             Dim AccountBalance = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.AdjustedCurrentBalance))
             Dim OutstandingBalance = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.AmountNotPaid))
@@ -570,10 +570,10 @@ Public Class AccountBillDetailControl
 
             Dim TotalPastDue = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.PastDueNotPaid))
 
-            drCurrentCharges(billSummaryData.Fn(InMemory.BillSummaryData.Fields.PreviousBalance, False)) = AccountBalance
+            drCurrentCharges(billSummaryData.Fn(InMemory.BillSummaryData.Fields.Previous_Balance, False)) = AccountBalance
             drCurrentCharges(FieldPastDue) = TotalPastDue
 
-            drTotals(billSummaryData.Fn(InMemory.BillSummaryData.Fields.PreviousBalance, False)) = AccountBalance
+            drTotals(billSummaryData.Fn(InMemory.BillSummaryData.Fields.Previous_Balance, False)) = AccountBalance
             drTotals(FieldPastDue) = TotalPastDue
 
             drCurrentCharges(billSummaryData.Fn(InMemory.BillSummaryData.Fields.PreviousBalanceNotPaid, False)) = OutstandingBalance
@@ -592,7 +592,7 @@ Public Class AccountBillDetailControl
             ' instead of summed.
             drTotals(FieldTax) = OneTimeChargesTax + RecurringChargesTax
 
-            Dim FieldOneTimeCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.OneTimeCharges, False)
+            Dim FieldOneTimeCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.One_Time_Charges, False)
 
             Dim OneTimeChargesCurrent = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.OneTimeCharges))
             Dim OneTimeChargesNotPaid = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.OneTimeNotPaid))
@@ -601,7 +601,7 @@ Public Class AccountBillDetailControl
             drAppliedCredits(FieldOneTimeCharges) = OneTimeChargesNotPaid
             drTotals(FieldOneTimeCharges) = OneTimeChargesCurrent + OneTimeChargesNotPaid
 
-            Dim FieldRecurringCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.RecurringCharges, False)
+            Dim FieldRecurringCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.Recurring_Charges, False)
 
             Dim RecurringChargesCurrent = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.RecurringCharges))
             Dim RecurringChargesNotPaid = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.RecurringNotPaid))
@@ -610,7 +610,7 @@ Public Class AccountBillDetailControl
             drAppliedCredits(FieldRecurringCharges) = RecurringChargesNotPaid
             drTotals(FieldRecurringCharges) = RecurringChargesCurrent + RecurringChargesNotPaid
 
-            Dim FieldCurrentCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.CurrentCharges, False)
+            Dim FieldCurrentCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.Current_Charges, False)
 
             ' Example: one-time tax 5, one-time charges 100 and recurring charges 200 give 305.
             ' The recurring tax is counted in the not-paid sum on the next line instead, matching
@@ -750,7 +750,7 @@ Public Class AccountBillDetailControl
         Dim oneConversion As New BilledHistory()
 
         ' The fiscal year is kept as text, and a database null becomes an empty entry.
-        PairItem = dr(oneConversion.Fn(BilledHistory.Fields.FiscalYear, False)).ToString
+        PairItem = dr(oneConversion.Fn(BilledHistory.Fields.Fiscal_Year, False)).ToString
 
         Return PairItem
     End Function
@@ -850,7 +850,7 @@ Public Class AccountBillDetailControl
         If m_accountType = BillingAccount.Account_Type.FundingProviders Then
             ' Requires the bill history table to have a column named after this BillSummaryData
             ' field. Otherwise the lookup returns Nothing and setting Caption throws.
-            dtSelectedSummary.Columns(InMemory.BillSummaryData.Fields.PreviousBalance.ToString).Caption = "Reimbursable Previous Balance"
+            dtSelectedSummary.Columns(InMemory.BillSummaryData.Fields.Previous_Balance.ToString).Caption = "Reimbursable Previous Balance"
         End If
         dtSelectedSummary.AcceptChanges()
 

@@ -145,7 +145,7 @@ Partial Public Class ButtonPropertiesDisplayNew
 
       Dim buttonText As String = String.Empty
       If Me.ConfiguredSet.HasButton(btnNumber, btnType, 0) Then
-        Select Case Me.ConfiguredSet.GetButtonValue(Of Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)(ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current)
+        Select Case Me.ConfiguredSet.GetButtonValue(Of Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)(ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current)
           Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.General
             buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.BnDefaultLabel, btnNumber, btnType, 0, DataRowVersion.Current)
           Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Manufacturer

@@ -253,7 +253,7 @@ Public Class CAIRSDetailsListForm
   Protected Default ReadOnly Property IsNewRecord(ByVal recordGuid As Guid) As Boolean
     Get
       Dim dt As DataTable = DataSetForList.Tables(0)
-      Return dt.Select(SQLExpr(GuidFieldNameInGrid, recordGuid.ToString, True, "=", False, "", True))(0).RowState = DataRowState.Added
+      Return dt.Select(ADOMod.SQLExpr(GuidFieldNameInGrid, recordGuid.ToString, True, "=", False, "", True))(0).RowState = DataRowState.Added
 
     End Get
   End Property

@@ -1122,10 +1122,10 @@ Public Class CAIRSMenu
     Public Sub AddCiscoMenu(ByVal rootMenu As MenuItem)
         ' The whole branch is skipped unless this switch type's menu is enabled. The classic flag
         ' then controls the phone list.
-        If Not Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Schema.Switch.SwitchType.CiscoCallManager) Then Return
+        If Not Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager) Then Return
 
-        Dim classicMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowClassicSwitchTypeMenu(Schema.Switch.SwitchType.CiscoCallManager)
-        Dim standardMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowStandardSwitchTypeMenu(Schema.Switch.SwitchType.CiscoCallManager)
+        Dim classicMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowClassicSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager)
+        Dim standardMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowStandardSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager)
 
         If classicMenu Then
             Dim cisco As MenuItem = AddSubMenu(rootMenu, New Cisco, GetType(FrmSubMenu), False, My.Resources.Images.Set_Device_24)
@@ -1142,10 +1142,10 @@ Public Class CAIRSMenu
 
     Public Sub AddAS5300Menu(ByVal rootMenu As MenuItem)
         ' Added whenever this switch type's menu is enabled.
-        If Not Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Schema.Switch.SwitchType.AS5300) Then Return
+        If Not Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.AS5300) Then Return
 
-        Dim classicMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowClassicSwitchTypeMenu(Schema.Switch.SwitchType.AS5300)
-        Dim standardMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowStandardSwitchTypeMenu(Schema.Switch.SwitchType.AS5300)
+        Dim classicMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowClassicSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.AS5300)
+        Dim standardMenu As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowStandardSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.AS5300)
 
 
         Dim avaya As MenuItem = AddSubMenu(rootMenu, New Avaya, GetType(FrmSubMenu), False, My.Resources.Images.Set_Device_24)
@@ -1155,8 +1155,8 @@ Public Class CAIRSMenu
     End Sub
 
     Public Sub AddCALTETIXMenu(ByVal rootMenu As MenuItem)
-        Dim caltetix3C_Show As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Schema.Switch.SwitchType.CALTETIX)
-        Dim caltetix2000_Show As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Schema.Switch.SwitchType.UM8700)
+        Dim caltetix3C_Show As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.CALTETIX_3C)
+        Dim caltetix2000_Show As Boolean = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.CALTETIX_UM8700)
 
         ' The group appears if either switch type is enabled. When only the second type is on, it
         ' holds just the mailbox entry, because the device entries below stop at the early exit.
@@ -2228,7 +2228,7 @@ Public Class CAIRSMenu
                     AddSystemSettingsMenu_CreateConfigurationPackageSubMenu(childMenu, "Set Device Package", "Set Device Package", Schema.ConfigurationPackage.PackageType.Set_Device, My.Resources.Images.Set_Device_24)
                     AddSystemSettingsMenu_CreateConfigurationPackageSubMenu(childMenu, "Circuit Package", "Circuit Package", Schema.ConfigurationPackage.PackageType.Circuit, My.Resources.Images.Circuit_24)
                     AddSystemSettingsMenu_CreateConfigurationPackageSubMenu(childMenu, "Cell Phone Package", "Cell Phone Package", Schema.ConfigurationPackage.PackageType.Cell_Phone, My.Resources.Images.CellPhone_24)
-                    AddSystemSettingsMenu_CreateConfigurationPackageSubMenu(childMenu, "Authorization Code Package", "Authorization Code Package", Schema.ConfigurationPackage.PackageType.Auth_Code, My.Resources.Images.Accounts_24)
+                    AddSystemSettingsMenu_CreateConfigurationPackageSubMenu(childMenu, "Authorization Code Package", "Authorization Code Package", Schema.ConfigurationPackage.PackageType.Authorization_Code, My.Resources.Images.Accounts_24)
                     AddSystemSettingsMenu_CreateConfigurationPackageSubMenu(childMenu, "General Task Package", "General Task Package", Schema.ConfigurationPackage.PackageType.General_Task, My.Resources.Images.Task_24)
                 End With
 

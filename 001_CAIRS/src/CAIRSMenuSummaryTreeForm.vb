@@ -116,7 +116,7 @@ Public Class CAIRSMenuSummaryTreeForm
         m_UltraGrid.DisplayLayout.Override.GroupBySummaryDisplayStyle = Infragistics.Win.UltraWinGrid.GroupBySummaryDisplayStyle.SummaryCells
         m_UltraGrid.DisplayLayout.Override.SummaryFooterCaptionVisible = Infragistics.Win.DefaultableBoolean.False
 
-        Dim sPgmFldName As String = GeneralSummary.Fields.Count.ToString
+        Dim sPgmFldName As String = GeneralSummary.Fields.Total_Records.ToString
 
 
         'Grouping Summary Chart:

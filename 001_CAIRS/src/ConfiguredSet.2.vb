@@ -72,8 +72,8 @@ Partial Public Class ConfiguredSet
         oDT.Columns.Add(oDCDisplayName)
 
         'ButtonNumber
-        Dim oDCButtonNumberDL As New DataColumn(DirectoryLine.Fields.Button.ToString, GetType(Byte))
-        TransferPropertiesToColumn($"{DirectoryLine.TblName}", $"{DirectoryLine.Fields.Button.ToString}", oDCButtonNumberDL, False, False)
+        Dim oDCButtonNumberDL As New DataColumn(DirectoryLine.Fields.SetButtonGUID.ToString, GetType(Byte))
+        TransferPropertiesToColumn($"{DirectoryLine.TblName}", $"{DirectoryLine.Fields.SetButtonGUID.ToString}", oDCButtonNumberDL, False, False)
         oDT.Columns.Add(oDCButtonNumberDL)
 
         'BaseChannel
@@ -340,8 +340,8 @@ Partial Public Class ConfiguredSet
         oDT.Columns.Add(oDCButtonNumber)
 
         'ButtonSpan
-        Dim oDCButtonType As New DataColumn(DirectoryLine.Fields.Button.ToString, GetType(Byte))
-        TransferPropertiesToColumn($"{DirectoryLine.TblName}", $"{DirectoryLine.Fields.Button.ToString}", oDCButtonType, False, False)
+        Dim oDCButtonType As New DataColumn(DirectoryLine.Fields.SetButtonGUID.ToString, GetType(Byte))
+        TransferPropertiesToColumn($"{DirectoryLine.TblName}", $"{DirectoryLine.Fields.SetButtonGUID.ToString}", oDCButtonType, False, False)
         oDT.Columns.Add(oDCButtonType)
 
         'Language
@@ -502,8 +502,8 @@ Partial Public Class ConfiguredSet
             oRow(BillingAccount.Fields.Account_Type.ToString) = TMPAccount.ToString
         End If
         ' Manually add the Button if it's nothing
-        If SetRecord.Tables.Contains(DirectoryLine.TblName) AndAlso IsDBNull(oRow(DirectoryLine.Fields.Button.ToString)) Then
-            oRow(DirectoryLine.Fields.Button.ToString) = CByte(0)
+        If SetRecord.Tables.Contains(DirectoryLine.TblName) AndAlso IsDBNull(oRow(DirectoryLine.Fields.SetButtonGUID.ToString)) Then
+            oRow(DirectoryLine.Fields.SetButtonGUID.ToString) = CByte(0)
         End If
 
         oDT.Rows.Add(oRow)

@@ -696,7 +696,7 @@ Partial Public Class ConfiguredSet
         Public Overridable Function GetNewNumberRow() As DataRow
             Dim newRow As DataRow = Me.m_confSet.SetRecord.Tables("DirectoryLine").NewRow
             newRow(DirectoryLine.Fields.GUID.ToString) = Guid.NewGuid
-            newRow(DirectoryLine.Fields.ID.ToString) = DBNull.Value
+            newRow(DirectoryLine.Fields.GUID.ToString) = DBNull.Value
             newRow(DirectoryLine.Fields.GUID_Differences.ToString) = Guid.NewGuid
             newRow(CustomFields.Numbers.ToString) = [Enum].GetName(GetType(DirectoryLine.AppearanceType), DirectoryLine.AppearanceType.Unknown)
             newRow(DirectoryLine.Fields.NumberType.ToString) = Guid.NewGuid

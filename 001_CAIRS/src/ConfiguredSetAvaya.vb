@@ -25,13 +25,13 @@ Public Class ConfiguredSetAvaya
     Public Overrides Function GetDevicePropertiesPaneViewableFields() As List(Of String)
         Dim flds As List(Of String) = MyBase.GetDevicePropertiesPaneViewableFields
 
-        flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_ID))
-        flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Guid))
+        flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
+        flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
 
         flds.Add(SetMainSchema.Fn(SetMain.Fields.Music_On_Hold_ID))
         flds.Add(SetMainSchema.Fn(SetMain.Fields.Music_On_Hold_Guid))
 
-        flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_Guid))
+        flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
 
         flds.Add(CallPickUpGroupMemberSchema.Fn(CallPickUpGroupMember.Fields.Pickup_Group_Guid))
         flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.Location_ID))
@@ -60,7 +60,7 @@ Public Class ConfiguredSetAvaya
             Dim column As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(SetMainSchema.Fn(SetMain.Fields.Switch_Port_Name))
             column.Header.Caption = My.Resources.Messages.SwitchPortName
 
-            Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_ID))
+            Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
             cosNameCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_Avaya
 
             Dim colhdrName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Name))
@@ -68,7 +68,7 @@ Public Class ConfiguredSetAvaya
             ' caption> Name".
             colhdrName.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_Avaya & " Name"
 
-            Dim cosGuidCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_Guid))
+            Dim cosGuidCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
             cosGuidCol.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionName_Avaya
 
             Dim locIDColHdr As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Location_Name))

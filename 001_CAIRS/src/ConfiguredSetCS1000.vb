@@ -26,8 +26,8 @@ Public Class ConfiguredSetCS1000
     Public Overrides Function GetDevicePropertiesPaneViewableFields() As List(Of String)
         Dim flds As List(Of String) = MyBase.GetDevicePropertiesPaneViewableFields
 
-        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_ID))
-        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_Guid))
+        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
+        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
         flds.Add(FEATURES)
         flds.Add(CallPickUpGroupMemberSchema.Fn(CallPickUpGroupMember.Fields.Pickup_Group_Guid))
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Intercom_Group_Guid))
@@ -41,7 +41,7 @@ Public Class ConfiguredSetCS1000
         Select Case SetTypeCategory
             Case SetType.CategoryType.SingleLine, SetType.CategoryType.Multiline
             Case Else
-                flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Guid))
+                flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
         End Select
         ' This applies to every category except single line, multiline included, so multiline
         ' shows the three extra class of service Guids but not Class_Of_Service_Guid.
@@ -72,13 +72,13 @@ Public Class ConfiguredSetCS1000
             Dim column As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(SetMainSchema.Fn(SetMain.Fields.Switch_Port_Name))
             column.Header.Caption = My.Resources.Messages.SwitchPortName_CS1000
 
-            Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_ID))
+            Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
             cosNameCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName
 
             Dim colhdrName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Name))
             colhdrName.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName & " Name"
 
-            Dim cosGuidCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_ID))
+            Dim cosGuidCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
             cosGuidCol.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionGUID_CS1000
 
             Dim locIDColHdr As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_Name))
@@ -105,7 +105,7 @@ Public Class ConfiguredSetCS1000
     ''' by it. All other button types use the base lookup.
     ''' </summary>
     Public Overrides Function GetButtonGuidForFeatures(btnNumber As Integer, btnType As SetTypeButton.ButtonType, btnChannel As Integer) As Guid
-        Dim btnMode As ConfiguredSetButton.ConfiguredSetButtonType = GetButtonValue(ConfiguredSetButton.Fields.Conf_Set_Button_Type, btnNumber, btnType, btnChannel, DataRowVersion.Current)
+        Dim btnMode As ConfiguredSetButton.ConfiguredSetButtonType = GetButtonValue(ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)
         If btnMode = ConfiguredSetButton.ConfiguredSetButtonType.CS1000 Then
             Return GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.Directory_Line_Properties_Guid, btnNumber, btnType, btnChannel, DataRowVersion.Current)
         Else
@@ -130,7 +130,7 @@ Public Class ConfiguredSetCS1000
     ''' Returns the button's own number for CS1000-type buttons, otherwise PrimaryKey.
     ''' </summary>
     Public Overrides Function GetButtonNumberForFeature(btnNumber As Integer, btnType As SetTypeButton.ButtonType, btnChannel As Integer) As Integer
-        Dim btnMode As ConfiguredSetButton.ConfiguredSetButtonType = GetButtonValue(ConfiguredSetButton.Fields.Conf_Set_Button_Type, btnNumber, btnType, btnChannel, DataRowVersion.Current)
+        Dim btnMode As ConfiguredSetButton.ConfiguredSetButtonType = GetButtonValue(ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)
         If btnMode = ConfiguredSetButton.ConfiguredSetButtonType.CS1000 Then
             Return btnNumber
         Else

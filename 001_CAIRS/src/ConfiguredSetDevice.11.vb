@@ -33,7 +33,7 @@ Partial Public Class ConfiguredSetDevice
         For Each btn In Buttons.Select.Where(Function(b) b.RowState <> DataRowState.Deleted).Select(Function(b) b)
 
             Dim lstCheckRequired As List(Of String) = Nothing
-            Dim buttonTypeNum = CType(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfiguredSetButtonType)), ConfiguredSetButton.ConfiguredSetButtonType)
+            Dim buttonTypeNum = CType(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)), ConfiguredSetButton.ConfiguredSetButtonType)
 
             If buttonTypeNum = ConfiguredSetButton.ConfiguredSetButtonType.CPU Then
                 lstCheckRequired = GetCpuButtonPropertiesPaneViewableFields()
@@ -239,7 +239,7 @@ Partial Public Class ConfiguredSetDevice
                                        .ButtonNumber = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber))),
                                        .ButtonType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType),
                                        .ButtonChannel = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonChannel))),
-                                       .ConfBtnType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfiguredSetButtonType)), ConfiguredSetButton.ConfiguredSetButtonType)})
+                                       .ConfBtnType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)), ConfiguredSetButton.ConfiguredSetButtonType)})
         ' The list is walked from its last entry back to its first. Each ElementAtOrDefault call
         ' re-runs the query above against the current rows.
         For i As Integer = btns.Count() - 1 To 0 Step -1

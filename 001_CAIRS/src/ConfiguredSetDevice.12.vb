@@ -155,7 +155,7 @@ Partial Public Class ConfiguredSetDevice
         ''' </summary>
         Public Function CreateErrorText() As String
             Dim MyStringBuilder = New StringBuilder()
-            For Each Err In LstErrors
+            For Each Err As String In LstErrors
                 MyStringBuilder.Append(vbCrLf)
                 MyStringBuilder.Append(Err)
             Next

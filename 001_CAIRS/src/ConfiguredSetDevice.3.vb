@@ -129,7 +129,7 @@ Partial Public Class ConfiguredSetDevice
                 ' With a set type, only the virtual buttons of type 0 count, and any
                 ' configured buttons are ignored.
                 If vbtn.RowState = DataRowState.Deleted Then Continue For
-                If CByte(vbtn(SetTypeVirtualButton.Fields.ButtonType.ToString)) <> 0 Then
+                If CByte(vbtn(SetTypeVirtualButton.Fields.Button_Type.ToString)) <> 0 Then
                     Continue For
                 ElseIf CInt(vbtn(SetTypeVirtualButton.Fields.ButtonPosition.ToString)) < lowestNumber Then
                     lowestNumber = vbtn(SetTypeVirtualButton.Fields.ButtonPosition.ToString)

@@ -53,7 +53,7 @@ Partial Public Class ConfiguredSetDevice
             ' out here as well.
             Dim existingButtons = From btn As DataRow In Buttons.Select() Select New With {.ButtonNumber = CInt(btn("ButtonNumber")), .ButtonChannel = CInt(btn("ButtonChannel"))}
             Dim virtualButtonSchema As New SetTypeVirtualButton()
-            Dim virtualButtons = From vBtn As DataRow In SetType.Tables(virtualButtonSchema.TableName).Select() Select New With {.ButtonNumber = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.ButtonNumber))), .ButtonChannel = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.ButtonChannel)))}
+            Dim virtualButtons = From vBtn As DataRow In SetType.Tables(virtualButtonSchema.TableName).Select() Select New With {.ButtonNumber = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.Virtual_Button_Number))), .ButtonChannel = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.ButtonChannel)))}
             ' Max throws when the set type has no virtual buttons.
             Dim lastVirtualButton As Integer = virtualButtons.Max(Function(v) v.ButtonNumber)
 
@@ -401,7 +401,7 @@ Partial Public Class ConfiguredSetDevice
                 ' GUID are taken from the Original version. SwitchFeatures.Rows, unlike Select,
                 ' still holds deleted rows.
                 Dim buttonGuidFK As Guid = CType(row(SchemaView.SetButtonFeaturesDetailed.Fields.SetButtonGuid.ToString, DataRowVersion.Original), Guid)
-                Dim buttonGuid As Guid = CType(button(SetButton.Fields.Guid.ToString), Guid)
+                Dim buttonGuid As Guid = CType(button(Schema.SetButton.Fields.Guid.ToString), Guid)
 
                 If buttonGuidFK = buttonGuid Then
                     featureGuids.Add(CType(row(SchemaView.SetButtonFeaturesDetailed.Fields.GUID.ToString, DataRowVersion.Original), Guid))
@@ -478,7 +478,7 @@ Partial Public Class ConfiguredSetDevice
 
     Public Overridable Function GetButtonNumberForFeature(btnNumber As Integer, btnType As ButtonType, btnChannel As Integer) As Integer
 
-        Dim type As SchemaView.ConfiguredSetButton.ConfiguredSetButtonType = CType(CInt(GetButtonValue(SchemaView.ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)), SchemaView.ConfiguredSetButton.ConfiguredSetButtonType)
+        Dim type As SchemaView.ConfiguredSetButton.ConfiguredSetButtonType = CType(CInt(GetButtonValue(SchemaView.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)), SchemaView.ConfiguredSetButton.ConfiguredSetButtonType)
         ' A user button keeps its own number, and any other button maps to the device's
         ' PrimaryKey, the same number the device row uses when features load.
         If type = SchemaView.ConfiguredSetButton.ConfiguredSetButtonType.UserButton Then '   User Button 
@@ -538,7 +538,7 @@ Partial Public Class ConfiguredSetDevice
         If button IsNot Nothing Then
 
             ' Read before any feature is deleted, while the button row is still in place.
-            Dim isUserButton As Boolean = ((CInt(GetButtonValue(SchemaView.ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)) = 1))
+            Dim isUserButton As Boolean = ((CInt(GetButtonValue(SchemaView.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)) = 1))
 
 
             Dim btnGuid As Guid = DirectCast(button.Item("GUID"), Guid)
@@ -594,7 +594,7 @@ Partial Public Class ConfiguredSetDevice
 
         If button IsNot Nothing Then
 
-            Dim isUserButton As Boolean = ((CInt(GetButtonValue(SchemaView.ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)) = 1))
+            Dim isUserButton As Boolean = ((CInt(GetButtonValue(SchemaView.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)) = 1))
 
             Dim btnGuid As Guid = DirectCast(button.Item("GUID"), Guid)
             ' Matches on SwitchFeatureGuid instead of the row GUID.

@@ -222,7 +222,7 @@ Partial Public Class ConfiguredSetDevice
         Dim filtedVirtualFeatureRows() As DataRow = Nothing
         If SetType IsNot Nothing Then
             Dim virtualButtonGuid As Guid = Me.GetButtonAppearance(btnNumber, btnType).VirtualButtonGuid
-            filtedVirtualFeatureRows = SetType.Tables("SetTypeVirtualButtonFeature").Select(String.Format("{0}='{1}'", SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGuid.ToString, virtualButtonGuid))
+            filtedVirtualFeatureRows = SetType.Tables("SetTypeVirtualButtonFeature").Select(String.Format("{0}='{1}'", SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString, virtualButtonGuid))
         End If
 
         LoadFeaturesOntoButton(btnNumber, btnType, newFeatureCodes, featureBtn, Me.IsFkmFeature(btnNumber, btnType), True, showForm, filtedVirtualFeatureRows)
@@ -237,7 +237,7 @@ Partial Public Class ConfiguredSetDevice
     Protected Sub ConvertFeatures(btnNumber As Integer, btnType As Unique.DTO.Table.SetTypeButton.ButtonType)
         ' The Integer is converted to Boolean, so any nonzero ConfiguredSetButtonType becomes
         ' True.
-        Dim featureBtn As Boolean = CType(Me.GetButtonValue(SetBtn.Fields.ConfiguredSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current), Integer)
+        Dim featureBtn As Boolean = CType(Me.GetButtonValue(SetBtn.Fields.ConfSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current), Integer)
         ' Union drops duplicate codes. An empty result means nothing is converted and no form is
         ' created.
         Dim fullFeatureList As List(Of Guid) = GetExistingFeatureCodeGuidsForButton(btnNumber, btnType, 0).Union(GetNewFeatureCodeGuidsForButton(btnNumber, btnType, 0)).ToList()
@@ -342,7 +342,7 @@ Partial Public Class ConfiguredSetDevice
             Dim setTypeImage As New Unique.CAIRS.Common.Schema.SetTypeImage
             Dim ds As DataSet = e.GetValueFromHash(Of DataSet)("DataSet")
             ' Only the first row of the image table is used.
-            Me._setTypeImage = SetTypeBO.GetPictureFromBytes(CType(ds.Tables(setTypeImage.TableName).Rows(0)(setTypeImage.Fn(Unique.CAIRS.Common.Schema.SetTypeImage.Fields.Image, False)), Byte()))
+            Me._setTypeImage = SetTypeBO.GetPictureFromBytes(CType(ds.Tables(setTypeImage.TableName).Rows(0)(setTypeImage.Fn(Unique.CAIRS.Common.Schema.SetTypeImage.Fields.Set_Image, False)), Byte()))
             RaiseEvent SetImageLoaded(Me, EventArgs.Empty)
         End If
     End Sub
@@ -465,7 +465,7 @@ Partial Public Class ConfiguredSetDevice
             Dim physicalButtonNumber As Integer
             physicalButtonNumber = CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.PortNumber, False)))
 
-            If CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.ButtonType, False))) = SetTypeButton.ButtonCategory.Standard Then
+            If CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.Button_Type, False))) = SetTypeButton.ButtonCategory.Standard Then
                 ' Only the standard lookup is guarded. A missing key shows the message, leaves
                 ' addLoc as Nothing and skips the row. A missing key in the soft, feature or
                 ' expansion dictionaries throws out of the loop.
@@ -477,15 +477,15 @@ Partial Public Class ConfiguredSetDevice
                 End Try
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Standard
 
-            ElseIf CInt(row(SetTypeVirtualButton.Fields.ButtonType.ToString)) = SetTypeButton.ButtonCategory.Soft Then
+            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = SetTypeButton.ButtonCategory.Soft Then
                 addLoc = Me.SoftGroups(physicalButtonGuid)
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Soft
 
-            ElseIf CInt(row(SetTypeVirtualButton.Fields.ButtonType.ToString)) = SetTypeButton.ButtonCategory.Feature Then
+            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = SetTypeButton.ButtonCategory.Feature Then
                 addLoc = Me.FeatureGroups(physicalButtonGuid)
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Feature
 
-            ElseIf CInt(row(SetTypeVirtualButton.Fields.ButtonType.ToString)) = SetTypeButton.ButtonCategory.Expansion Then
+            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = SetTypeButton.ButtonCategory.Expansion Then
                 addLoc = Me.ExpansionGroups(physicalButtonGuid)
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion
 
@@ -500,7 +500,7 @@ Partial Public Class ConfiguredSetDevice
                 ' Buttons not configured on this set keep the Typical appearance with no
                 ' ButtonDisplay.
                 If Me.HasButton(physicalButtonNumber, type, 0) Then
-                    Select Case Me.GetButtonValue(Of SetBtn.ConfiguredSetButtonType)(SetBtn.Fields.ConfiguredSetButtonType, physicalButtonNumber, type, 0, DataRowVersion.Current)
+                    Select Case Me.GetButtonValue(Of SetBtn.ConfiguredSetButtonType)(SetBtn.Fields.ConfSetButtonType, physicalButtonNumber, type, 0, DataRowVersion.Current)
                         Case SetBtn.ConfiguredSetButtonType.Number
                             app.Appearance = ButtonAppearance.AppearanceType.Number
                             app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.Label, physicalButtonNumber, type, 0, DataRowVersion.Current)

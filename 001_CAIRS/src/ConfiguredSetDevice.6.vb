@@ -498,7 +498,7 @@ Partial Public Class ConfiguredSetDevice
 
         ' The new set type must have at least one virtual button; Min over an empty sequence
         ' throws.
-        minButton = newSet.Tables("SetTypeVirtualButton").Select().Select(Function(p) CInt(p.Item(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.ButtonNumber.ToString))).Min()
+        minButton = newSet.Tables("SetTypeVirtualButton").Select().Select(Function(p) CInt(p.Item(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))).Min()
 
         Dim pbv As Object = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PrimaryNumberButton, DataRowVersion.Current)
 

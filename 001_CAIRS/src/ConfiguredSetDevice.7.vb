@@ -63,8 +63,8 @@ Partial Public Class ConfiguredSetDevice
         If newDs IsNot Nothing Then
             Dim primaryKeyWouldBeOverwritten As Boolean
             For Each row As DataRow In newDs.Tables("FeatureKeyMapFeaturesDetailed").Rows
-                Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.ButtonNumber.ToString), Integer)
-                Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.ButtonType.ToString), ButtonType)
+                Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString), Integer)
+                Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Type.ToString), ButtonType)
                 If btnNumber = PrimaryKey AndAlso btnType = ButtonType.Button Then
                     ' On a CAMA switch a map that covers the primary key is allowed. The flag then
                     ' also skips the overwrite prompt below.
@@ -97,8 +97,8 @@ Partial Public Class ConfiguredSetDevice
         'For all features in Existing remove them from the Feature list so we can add the new ones
         If existingDs IsNot Nothing Then
             For Each row As DataRow In existingDs.Tables(_fkmFeats.ViewName).Rows
-                Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.ButtonNumber.ToString), Integer)
-                Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.ButtonType.ToString), ButtonType)
+                Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString), Integer)
+                Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Type.ToString), ButtonType)
                 ' Each delete is tried on its own, so one missing or failing button does not stop
                 ' the old map's other buttons from being removed.
                 Try
@@ -113,8 +113,8 @@ Partial Public Class ConfiguredSetDevice
             Dim addOnsCannotBeLoaded As Boolean = False
 
             For Each row As DataRow In newDs.Tables(_fkmFeats.ViewName).Rows
-                Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.ButtonNumber.ToString), Integer)
-                Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.ButtonType.ToString), ButtonType)
+                Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString), Integer)
+                Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Type.ToString), ButtonType)
 
                 ' A button can still be in use here, for example when the user chose to overwrite
                 ' it, so it is cleared before the map's feature goes on.
@@ -206,7 +206,7 @@ Partial Public Class ConfiguredSetDevice
         If _featureKeyMap Is Nothing Then
             Return True 'If its not loaded lets assume we can select for now
         End If
-        Dim fkmFeats = _featureKeyMap.Tables(_fkmFeats.ViewName).Select.Where(Function(f) CType(f(_fkmFeats.Fn(FeatureKeyMapFeaturesDetailed.Fields.ButtonNumber)), Integer) = btnNumber AndAlso CType(f(_fkmFeats.Fn(FeatureKeyMapFeaturesDetailed.Fields.ButtonType)), ButtonType) = btnType)
+        Dim fkmFeats = _featureKeyMap.Tables(_fkmFeats.ViewName).Select.Where(Function(f) CType(f(_fkmFeats.Fn(FeatureKeyMapFeaturesDetailed.Fields.Button_Number)), Integer) = btnNumber AndAlso CType(f(_fkmFeats.Fn(FeatureKeyMapFeaturesDetailed.Fields.Button_Type)), ButtonType) = btnType)
         Return fkmFeats.Count > 0
     End Function
 

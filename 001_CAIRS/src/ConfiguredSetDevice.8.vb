@@ -27,7 +27,7 @@ Partial Public Class ConfiguredSetDevice
         If Me.Buttons Is Nothing Then Exit Sub
 
         Dim numbers = From r In Me.Buttons.Select()
-                      Where Not r.RowState = DataRowState.Deleted AndAlso Not DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, False)), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Cpu
+                      Where Not r.RowState = DataRowState.Deleted AndAlso Not DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False)), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Cpu
                       Select Button_Number = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber, False)), Integer),
                              Button_Type = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonType, False)), ButtonType),
                              Button_Channel = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonChannel, False)), Integer)
@@ -261,7 +261,7 @@ Partial Public Class ConfiguredSetDevice
     ''' channel 0.
     ''' </summary>
     Public Sub GetNumberButton(ByRef btnNumber As Integer, ByRef btnType As ButtonType, Optional ByRef btnChannel As Integer = 0)
-        Dim setButtonType As Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType = CType(Me.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)
+        Dim setButtonType As Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType = CType(Me.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)
 
         If setButtonType = Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Cpu Then
             Return
@@ -455,7 +455,7 @@ Partial Public Class ConfiguredSetDevice
             Dim setMainSwitchPortCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.SetMain.Fields.PortGUID.ToString)
             setMainSwitchPortCol.Header.Caption = My.Resources.Messages.SwitchPortName
 
-            Dim setMainClassOfServCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfService.ToString)
+            Dim setMainClassOfServCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
             setMainClassOfServCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName
 
             Dim setMainClassOfRestNumber As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassMark.ToString)

@@ -58,8 +58,8 @@ Public Class ConfiguredSetDisplayCustomization
             If dtDisplay.Columns.Contains("VisibleToUser") Then
                 ovtu = dtDisplay.Columns("VisibleToUser").Ordinal
             End If
-            Dim ocw As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.ColumnWidth)).Ordinal
-            Dim ofn As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.FieldName)).Ordinal
+            Dim ocw As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.Column_Width)).Ordinal
+            Dim ofn As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.Field_Name)).Ordinal
             Dim orof As Integer = dtDisplay.Columns(dc.FnReadOnly).Ordinal
             Dim ocs As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.ColspanPosition)).Ordinal
             Dim odk As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.DisplayKey)).Ordinal

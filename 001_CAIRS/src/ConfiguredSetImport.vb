@@ -100,8 +100,8 @@ Public Class ConfiguredSetImport
         Next
 
         'hunt groups and members
-        NewColumn = New DataColumn(Schema.SwitchHuntGroup.Fields.Name.ToString, GetType(System.String))
-        TransferPropertiesToColumn("SwitchHuntGroup", Schema.SwitchHuntGroup.Fields.Name.ToString, NewColumn, False, True)
+        NewColumn = New DataColumn(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString, GetType(System.String))
+        TransferPropertiesToColumn("SwitchHuntGroup", Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString, NewColumn, False, True)
         ' The suffix tells the group name column apart in the caption.
         NewColumn.Caption = NewColumn.Caption & " (Groups)"
         ' Hunt group columns are optional, so a row with no group membership is still valid.

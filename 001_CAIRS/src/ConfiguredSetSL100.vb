@@ -21,8 +21,8 @@ Public Class ConfiguredSetSL100
 
     Public Overrides Function GetNumberButtonPropertiesPaneViewableFields() As List(Of String)
         Dim fields As List(Of String) = MyBase.GetNumberButtonPropertiesPaneViewableFields()
-        fields.Add(DirectoryLineProperties.Fields.ClassOfService.ToString())
-        fields.Add(DirectoryLineProperties.Fields.CustomerGroup.ToString())
+        fields.Add(DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())
+        fields.Add(DirectoryLineProperties.Fields.Customer_Group.ToString())
         fields.Add(DirectoryLineProperties.Fields.SubGroup.ToString())
         fields.Add(DirectoryLine.Fields.CallForwardAllNumber.ToString())
         fields.Add(DirectoryLine.Fields.CallForwardBusyNumber.ToString())
@@ -53,7 +53,7 @@ Public Class ConfiguredSetSL100
         Return fields
     End Function
 
-    Public Sub New(ByVal setGuid As Guid, Optional ByVal confType As SetManagementDerived.ConfigurationType = SetManagementDerived.ConfigurationType.Standard)
+    Public Sub New(ByVal setGuid As Guid, Optional ByVal confType As SetManagementDerived.ConfigurationType = SetManagementDerived.ConfigurationType.ConfiguredSet)
         MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.SL100, confType)
     End Sub
 
@@ -66,7 +66,7 @@ Public Class ConfiguredSetSL100
             portColumn.Header.Caption = My.Resources.Messages.SwitchPortName_CS2100
         End If
         If buttonPropsGrid IsNot Nothing Then
-            Dim cosColumn As UltraGridColumn = buttonPropsGrid.Rows.Band.Columns(DirectoryLineProperties.Fields.ClassOfService.ToString())
+            Dim cosColumn As UltraGridColumn = buttonPropsGrid.Rows.Band.Columns(DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())
             cosColumn.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName
             Dim cosNameColumn As UltraGridColumn = buttonPropsGrid.Rows.Band.Columns(DirectoryLineProperties.Fields.ClassOfServiceName.ToString())
             cosNameColumn.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName & " Name"

@@ -223,7 +223,7 @@ Public Class LoginLocal
         Dim sqlConnection As SqlClient.SqlConnection = Nothing
         Try
             sqlConnection = New SqlClient.SqlConnection(connectionString)
-            selectCommand = New SqlClient.SqlCommand("Select " & Unique.CAIRS.Common.Schema.Version.Fields.SchemaVersion.ToString & " From " & Unique.CAIRS.Common.Schema.Version.TblName, sqlConnection)
+            selectCommand = New SqlClient.SqlCommand("Select " & Unique.CAIRS.Common.Schema.Version.Fields.Version_Number.ToString & " From " & Unique.CAIRS.Common.Schema.Version.TblName, sqlConnection)
 
             sqlConnection.Open()
 

@@ -168,7 +168,7 @@ Friend Class EWSDManagement
     ''' </summary>
     Public Sub HandleGetDevicePropertiesPaneViewableFields(ByVal lst As List(Of String))
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.Status.ToString)
-        lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfService.ToString)
+        lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceName.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestriction.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionName.ToString)
@@ -199,7 +199,7 @@ Friend Class EWSDManagement
             Dim portCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.SetMain.Fields.Port.ToString)
             CType(portCol.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = My.Resources.Messages.SwitchPortName_EWSD
 
-            Dim classOfSvc As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfService.ToString)
+            Dim classOfSvc As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
             CType(classOfSvc.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = My.Resources.Messages.SwitchClassOfServiceName_EWSD
 
             Dim classOfSvcName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceName.ToString)

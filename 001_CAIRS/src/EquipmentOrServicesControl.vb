@@ -314,7 +314,7 @@ Public Class EquipmentOrServicesControl
         primaryBand.SummaryFooterCaption = String.Empty
 
         Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.MonthlyCost))
-        Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.OneTimeCost))
+        Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.One_Time_Cost))
         Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.ProratedCost))
         Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.TotalCost))
 

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 Imports CAIRS.Utilities
 Imports System.Windows.Forms
 Imports Unique.Utilities.Menu

@@ -37,8 +37,8 @@ Partial Public Class FacilitiesConnectivityControl
 	''' </summary>
 	Private Sub AfterCrossCellUpdate_TerminalView(ByVal colName As String, ByVal cellUpdated As UltraGridCell)
 		'Changing the building.
-		If colName = ConnectivityTerminalList.Fields.BuildingKEY.ToString Then
-			Dim frameCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.TerminalKEY.ToString)
+		If colName = ConnectivityTerminalList.Fields.BuildingGUID.ToString Then
+			Dim frameCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.TerminalGUID.ToString)
 			' A blank terminal cell stays DBNull instead of becoming Guid.Empty.
 			If frameCell.Value IsNot DBNull.Value Then
 				'clear terminal as the previous value may no longer exist as a valid option if the building changed.
@@ -70,7 +70,7 @@ Partial Public Class FacilitiesConnectivityControl
 						Dim FNBUILDING_NUMBER As String = schBuilding.Fn(ConnectivityBuildingPickList.Fields.DataVALUE_BuildingNUMBER)
 						' Copies the selected row's building number column into the site cell.
 						If .HasColumn(FNBUILDING_NUMBER) Then
-							Dim siteCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.SiteKEY.ToString)
+							Dim siteCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.SiteGUID.ToString)
 							siteCell.Value = .ValueInSelectedRow(FNBUILDING_NUMBER)
 						End If
 					End If
@@ -89,7 +89,7 @@ Partial Public Class FacilitiesConnectivityControl
 			'Update Terminal Dropdown if we successfully reached here. It would get not dropdown if it was a grid or a cleared dropdown.
 			UpdateTerminalDropdown(cellUpdated, frameCell, True)
 
-		ElseIf colName = ConnectivityTerminalList.Fields.TerminalKEY.ToString Then
+		ElseIf colName = ConnectivityTerminalList.Fields.TerminalGUID.ToString Then
 			' The DBNull test must come first, because CType of DBNull to Guid throws.
 			If cellUpdated.Value IsNot DBNull.Value AndAlso CType(cellUpdated.Value, Guid) <> Guid.Empty Then
 				' Row.Update commits the row. Binding posts are only resynced when that commit
@@ -101,11 +101,11 @@ Partial Public Class FacilitiesConnectivityControl
 					UpdateInBindingPostInChildRows(uGrid.Rows(cellUpdated.Row.Index - 1))
 				End If
 			End If
-		ElseIf colName = ConnectivityTerminalList.Fields.SiteKEY.ToString Then
+		ElseIf colName = ConnectivityTerminalList.Fields.SiteGUID.ToString Then
 			' siteCell holds the building cell and buildingCell holds the terminal cell; both
 			' are cleared below.
-			Dim siteCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.BuildingKEY.ToString)
-			Dim buildingCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.TerminalKEY.ToString)
+			Dim siteCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.BuildingGUID.ToString)
+			Dim buildingCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.TerminalGUID.ToString)
 
 			Dim dropSearch As DropdownSearch = TryCast(siteCell.ValueListResolved, DropdownSearch)
 			If dropSearch IsNot Nothing Then
@@ -129,7 +129,7 @@ Partial Public Class FacilitiesConnectivityControl
 				buildingCell.Value = Guid.Empty
 				' The cleared building cell is passed as the updated cell so the building
 				' branch also refreshes the terminal dropdown.
-				AfterCrossCellUpdate_TerminalView(ConnectivityTerminalList.Fields.BuildingKEY.ToString, siteCell)
+				AfterCrossCellUpdate_TerminalView(ConnectivityTerminalList.Fields.BuildingGUID.ToString, siteCell)
 			End If
 		End If
 	End Sub
@@ -138,7 +138,7 @@ Partial Public Class FacilitiesConnectivityControl
 	''' Handles edits to a path row's connection and path columns.
 	''' </summary>
 	Private Sub AfterCrossCellUpdate_ConnectivityPathView(ByVal colName As String, ByVal cellUpdated As UltraGridCell)
-		If colName = ConnectivityPathList.Fields.ConnectionKEY.ToString Then
+		If colName = ConnectivityPathList.Fields.ConnectionGUID.ToString Then
 			Dim connectionKey As Guid = CType(cellUpdated.Value, Guid)
 			Dim cableGuidCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityPathList.Fields.PathKEY.ToString)
 			Dim tag As String = GetConnectionPathTag(cellUpdated)
@@ -192,7 +192,7 @@ Partial Public Class FacilitiesConnectivityControl
 				Exit Sub
 			End If
 
-			Dim terminalKey As Guid = GuidHelper.ObjectToGuid(cellUpdated.Row.ParentRow.Cells(ConnectivityTerminalList.Fields.TerminalKEY.ToString).Value)
+			Dim terminalKey As Guid = GuidHelper.ObjectToGuid(cellUpdated.Row.ParentRow.Cells(ConnectivityTerminalList.Fields.TerminalGUID.ToString).Value)
 			Dim strValueListGroupType As String
 
 			Dim seTerminalApp As Search.Group
@@ -204,7 +204,7 @@ Partial Public Class FacilitiesConnectivityControl
 				' failure the old path value is restored before any cell of this row changes.
 				If Not IsBottomRow(rowParentRow) Then
 					Dim rowNext As UltraGridRow = uGrid.Rows(rowParentRow.Index + 1)
-					Dim cellNextTerminal As UltraGridCell = rowNext.Cells(ConnectivityTerminalList.Fields.BuildingKEY.ToString)
+					Dim cellNextTerminal As UltraGridCell = rowNext.Cells(ConnectivityTerminalList.Fields.BuildingGUID.ToString)
 					' Throw away the result.  If no error then go on. If an error then depend on value from m_lastCellValue
 					Dim success As Boolean = UpdateBuildingDropdown(cellNextTerminal, True)
 					If Not success Then
@@ -269,7 +269,7 @@ Partial Public Class FacilitiesConnectivityControl
 	''' </summary>
 	Private Sub UpdateInBindingPostInChildRows(ByVal parentRow As UltraGridRow)
 		Dim fnPathGuid As String = ConnectivityPathList.Fields.PathKEY.ToString()
-		Dim fnInTerminalGuid As String = ConnectivityPathList.Fields.inTerminalKEY.ToString()
+		Dim fnInTerminalGuid As String = ConnectivityPathList.Fields.InTerminalGUID.ToString()
 
 		' Find the next terminal guid if one exists.
 		Dim nextTerminalGuid As Guid = UpdateInBindingPostInChildRows_GetCrossToTerminalGuid(parentRow)
@@ -298,7 +298,7 @@ Partial Public Class FacilitiesConnectivityControl
 
 		If Not IsBottomRow(parentRow) Then
 			Dim rowNext As UltraGridRow = uGrid.Rows(parentRow.Index + 1)
-			Dim objToTerm As Object = rowNext.Cells(ConnectivityTerminalList.Fields.TerminalKEY.ToString).Value
+			Dim objToTerm As Object = rowNext.Cells(ConnectivityTerminalList.Fields.TerminalGUID.ToString).Value
 			If Not GuidHelper.IsGuidValueEmpty(objToTerm) Then
 				guidToTerm = CType(objToTerm, Guid)
 			End If
@@ -415,7 +415,7 @@ Partial Public Class FacilitiesConnectivityControl
 			End With
 		End If
 		pathRow.Cells(ConnectivityPathList.Fields.terminationDate).Value = drMultiple(schMult.Fn(ConnectionMultiple.Fields.termination_date, False))
-		pathRow.Cells(ConnectivityPathList.Fields.inTerminalKEY).Value = drMultiple(schMult.Fn(ConnectionMultiple.Fields.in_terminal_key, False))
+		pathRow.Cells(ConnectivityPathList.Fields.InTerminalGUID).Value = drMultiple(schMult.Fn(ConnectionMultiple.Fields.in_terminal_key, False))
 		pathRow.Cells(ConnectivityPathList.Fields.terminalTypeKEY).Value = drMultiple(schMult.Fn(ConnectionMultiple.Fields.terminal_type_key, False))
 
 		' An add row is not committed here. It is committed when the add row itself is
@@ -435,7 +435,7 @@ Partial Public Class FacilitiesConnectivityControl
 		pathRow.Cells(ConnectivityPathList.Fields.buildingNumber.ToString()).Value = DBNull.Value
 		pathRow.Cells(ConnectivityPathList.Fields.frameType.ToString()).Value = DBNull.Value
 		pathRow.Cells(ConnectivityPathList.Fields.terminationDate.ToString()).Value = DBNull.Value
-		pathRow.Cells(ConnectivityPathList.Fields.inTerminalKEY.ToString()).Value = DBNull.Value
+		pathRow.Cells(ConnectivityPathList.Fields.InTerminalGUID.ToString()).Value = DBNull.Value
 		pathRow.Cells(ConnectivityPathList.Fields.terminalTypeKEY.ToString()).Value = DBNull.Value
 		If Not pathRow.IsAddRow Then
 			pathRow.Update()
@@ -454,15 +454,15 @@ Partial Public Class FacilitiesConnectivityControl
 		Dim schCable As New Unique.CAIRS.Common.Schema.View.ConnectivityConnectionPickList
 		Dim FNSITE_KEY, FNFRAME_KEY As Guid
 		Dim NEXT_SITE_KEY As Guid
-		FNSITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.SiteKEY)))
+		FNSITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.SiteGUID)))
 		FNFRAME_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.FrameKEY)))
 		If FNFRAME_KEY = Guid.Empty Then Return selectedItemRetVal
-		NEXT_SITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.TerminalKEY)))
+		NEXT_SITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.TerminalGUID)))
 		' blank dropdown is not dirty case, or it was dirty but was set to blank
 		Dim sch As New ConnectivityTerminalList
-		Dim colSite As String = sch.Fn(ConnectivityTerminalList.Fields.SiteKEY)
-		Dim colBuilding As String = sch.Fn(ConnectivityTerminalList.Fields.BuildingKEY)
-		Dim colFrame As String = sch.Fn(ConnectivityTerminalList.Fields.TerminalKEY)
+		Dim colSite As String = sch.Fn(ConnectivityTerminalList.Fields.SiteGUID)
+		Dim colBuilding As String = sch.Fn(ConnectivityTerminalList.Fields.BuildingGUID)
+		Dim colFrame As String = sch.Fn(ConnectivityTerminalList.Fields.TerminalGUID)
 
 		'#71568 When site number is cleared, copy out also copies over the building and term of the in.  
 		' This data is already there.  This should not occur.

@@ -221,7 +221,7 @@ Partial Public Class FacilitiesConnectivityControl
             ' selected.
             If dr.RowState = DataRowState.Added OrElse dr.RowState = DataRowState.Detached Then
                 amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.AppearanceBayNumber.ToString(), False, False, False) = "1"
-                amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.ConnectionSequence.ToString(), False, False, False) = DataViewModel?.Data?.SelectedItem?.AssignmentWrapper?.DTO?.ConnectionSequence
+                amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Connection_Sequence.ToString(), False, False, False) = DataViewModel?.Data?.SelectedItem?.AssignmentWrapper?.DTO?.ConnectionSequence
                 'THE INCOMING RECORD IS BASED ON THE SCHEMA - NOT ON THE DATABASE
             End If
 

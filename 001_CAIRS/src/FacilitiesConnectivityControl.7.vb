@@ -429,7 +429,7 @@ Partial Public Class FacilitiesConnectivityControl
     ''' <remarks>Segments those paths used by a terminal to between the terminal and the building housing that terminal</remarks>
     Private Function UpdateConnectionPathDropdown(ByVal pathCell As UltraGridCell) As Boolean
         Dim fieldConnectionGroup As String = ConnectivityPathList.Fields.ConnectionGroupGUID.ToString
-        Dim fieldPathGuid As String = ConnectivityPathList.Fields.PathGUID.ToString
+        Dim fieldPathGuid As String = ConnectivityPathList.Fields.InPathGUID.ToString
         Dim fieldConnectionType As String = ConnectivityPathList.Fields.ConnectionType.ToString
 
         Dim cellConnectionGroup As UltraGridCell = pathCell.Row.Cells(fieldConnectionGroup)

@@ -403,7 +403,7 @@ Partial Public Class FacilitiesConnectivityControl
                     If hlpCurrent.CurrentRow.RowState <> DataRowState.Unchanged Then
                         'At this point, we know this is a new record that was not saved but had a value for the port. This value was undone. 
                         Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.DedicatedPlant.ToString) = DedicatedPlant.None
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
                     End If
                 End If
             End If
@@ -502,7 +502,7 @@ Partial Public Class FacilitiesConnectivityControl
                             'The user refuses to change the physical type. Return now.
                             If hlpCurrent.CurrentRow.RowState <> DataRowState.Unchanged Then
                                 Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                                Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.DedicatedPlant.ToString) = DedicatedPlant.None
+                                Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
                             End If
                             Exit Sub
                         End If
@@ -569,12 +569,12 @@ Partial Public Class FacilitiesConnectivityControl
                 If hlpCurrent.CurrentRow Is Nothing Then
                     If hlpNew.CurrentRow.RowState <> DataRowState.Unchanged Then
                         Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.DedicatedPlant.ToString) = DedicatedPlant.None
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
                     End If
                 Else
                     If hlpCurrent.CurrentRow.RowState <> DataRowState.Unchanged Then
                         Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.DedicatedPlant.ToString) = DedicatedPlant.None
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
                     End If
                 End If
                 boolStop = True

@@ -691,8 +691,8 @@ Public Class FileAttachmentControl
     Private Shared Function GetAttachFileType() As String
         Dim attachFileTypeDTO As New Unique.CAIRS.Common.Schema.AttachFileType
 
-        Dim txtIDCol As String = attachFileTypeDTO.Fn(Unique.CAIRS.Common.Schema.AttachFileType.Fields.AttachFileTypeID, False)
-        Dim txtFileExtnCol As String = attachFileTypeDTO.Fn(Unique.CAIRS.Common.Schema.AttachFileType.Fields.FileExtn, False)
+        Dim txtIDCol As String = attachFileTypeDTO.Fn(Unique.CAIRS.Common.Schema.AttachFileType.Fields.GUID, False)
+        Dim txtFileExtnCol As String = attachFileTypeDTO.Fn(Unique.CAIRS.Common.Schema.AttachFileType.Fields.Extension, False)
 
         Dim id As String
         Dim fileExtn As String

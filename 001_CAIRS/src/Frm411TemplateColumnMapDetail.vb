@@ -232,9 +232,9 @@ Public Class Frm411TemplateColumnMapDetail
     Dim fldGuid As String = schColMap.Fn(Interface411_ColumnMapping.Fields.GUID)
     Dim fld411Guid As String = schColMap.Fn(Interface411_ColumnMapping.Fields._411TemplateGUID)
     Dim fldIndex As String = schColMap.Fn(Interface411_ColumnMapping.Fields.ColumnIndex)
-    Dim fldTName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.TableName)
-    Dim fldFName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.FieldName)
-    Dim fldCName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.CustomName)
+    Dim fldTName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Table_Name)
+    Dim fldFName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Field_Name)
+    Dim fldCName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Custom_Name)
 
 
     Private Sub m_grdColumnMapping_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles m_grdColumnMapping.AfterCellUpdate

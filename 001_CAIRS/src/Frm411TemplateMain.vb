@@ -47,7 +47,7 @@ Partial Public Class Frm411TemplateMain
         Get
             ' This reads the current field value from the details form, so that form must already
             ' exist.
-            Return Me.m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface411.Fields.Use_PhoneBook.ToString, True)
+            Return Me.m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface411.Fields.Use_Phone_Book.ToString, True)
         End Get
     End Property
 
@@ -182,7 +182,7 @@ Partial Public Class Frm411TemplateMain
                 Throw New ApplicationException("Site(s) need to be associated before attempting to create files.")
             End If
 
-            o411CreateHelper.Create411Interface_Prevalidate()
+            o411CreateHelper.Create411Interface_Prevalidate(False)
             Dim ms As Unique.Utilities.ModelState = o411CreateHelper.Create411Interface_CreateModelState(mydt, tblColMap, o411CreateHelper)
             ' When control transfer returns False, the run stops quietly with no message and no
             ' files.

@@ -248,7 +248,7 @@ Partial Public Class FrmAS5300Detail
                 ' current row.
                 ReplaceExistingDtoWithConvertedDtoInModelState(newDtoVoip)
             Else
-                Dim overwriteFields = m_tdmToAs5300AssociatedData.GetOverwriteFieldsByFieldGroupName(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.AS5300.GroupNames.DefaultFields.ToString)
+                Dim overwriteFields = m_tdmToAs5300AssociatedData.GetOverwriteFieldsByFieldGroupName(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.AS5300.GroupNames.Main_.ToString)
                 UpdateExistingAs5300PhoneDtoWithAssociatedData(m_tdmToAs5300AssociatedData, overwriteFields)
             End If
 

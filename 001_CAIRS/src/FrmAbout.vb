@@ -63,12 +63,12 @@ Public NotInheritable Class FrmAbout
             WinController.TransferControl(Ms)
             Dim ds As DataSet = CType(Ms.HashTable("DataSet"), DataSet)
 
-            If IsDatasetWithRows(ds) Then
-                version = "Database Version: " & ds.Tables(0).Rows(0).Item(Global.Unique.CAIRS.Common.Schema.Version.Fields.Database_Version.ToString).ToString
+            If ADOMod.IsDatasetWithRows(ds) Then
+                version = "Database Version: " & ds.Tables(0).Rows(0).Item(Global.Unique.CAIRS.Common.Schema.Version.Fields.Version_Number.ToString).ToString
 
                 ' The date is appended only when it is not DBNull.
-                If Not ds.Tables(0).Rows(0).Item(Global.Unique.CAIRS.Common.Schema.Version.Fields.Date_Created.ToString) Is System.DBNull.Value Then
-                    version = version & " ,Date: " & ds.Tables(0).Rows(0).Item(Global.Unique.CAIRS.Common.Schema.Version.Fields.Date_Created.ToString).ToString
+                If Not ds.Tables(0).Rows(0).Item(Global.Unique.CAIRS.Common.Schema.Version.Fields.Conversion_Date.ToString) Is System.DBNull.Value Then
+                    version = version & " ,Date: " & ds.Tables(0).Rows(0).Item(Global.Unique.CAIRS.Common.Schema.Version.Fields.Conversion_Date.ToString).ToString
                 End If
             End If
 

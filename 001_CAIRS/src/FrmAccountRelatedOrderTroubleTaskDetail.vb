@@ -165,7 +165,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
                 ' Past due means the requested due date is before today's midnight and no
                 ' completion date is recorded. For example, a row run on the 10th with a due date
                 ' of the 10th is not past due, while one due on the 9th is.
-                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.RequestedDueDate.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.Due_Date.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
                 grp.AddItemToSearch(New Item(WorkOrderListView.Fields.ReqCompletedDate.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
         End Select
 
@@ -282,7 +282,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
             Case TroubleFilterOptions.All
                 'Dont do anything. This adds no filters to the whole data set
             Case TroubleFilterOptions.PastDue
-                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.RequestedDueDate.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.Due_Date.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
                 grp.AddItemToSearch(New Item(WorkOrderListView.Fields.ReqCompletedDate.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
         End Select
 

@@ -36,7 +36,7 @@ Public Class FrmAcdGroupDetails : Inherits FrmGenericEditDetails
 
         ' With no active row, nothing is sent and no message is shown.
         If rowToUpdate IsNot Nothing Then
-            Dim acdMemberGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(rowToUpdate.Cells(Unique.CAIRS.Common.Schema.View.AcdMemberListDetails.Fields.ACDMemberGUID.ToString()).Value)
+            Dim acdMemberGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(rowToUpdate.Cells(Unique.CAIRS.Common.Schema.View.AcdMemberListDetails.Fields.GUID.ToString()).Value)
             Dim groupGUID As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(rowToUpdate.Cells(Unique.CAIRS.Common.Schema.View.AcdMemberListDetails.Fields.ACDGroupGUID.ToString()).Value)
             Dim ms As New Unique.Utilities.ModelState("DistributionGroup.UPDATE.SetAsPrimary")
             ms.HashTable("GUID") = acdMemberGuid
@@ -48,7 +48,7 @@ Public Class FrmAcdGroupDetails : Inherits FrmGenericEditDetails
                 messageShow = True
             Catch ex As Exception
                 Dim eNew As New Exception("Unable to set the selected distribution member as the primary", ex)
-                Me.DisplayMessage.ShowErrorForm(Me, eNew, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+                DisplayMessage.ShowErrorForm(Me, eNew, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
             End Try
 
             ' The grid is reloaded whether or not the update failed, so it always shows the

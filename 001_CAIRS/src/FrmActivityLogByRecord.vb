@@ -57,6 +57,6 @@ Public Class FrmActivityLogByRecord
         band = m_Grid.DisplayLayout.Bands(0)
         ' Sets a band-wide format on every row; repeating it gives the same result. "G" shows
         ' short date plus long time.
-        band.Columns(actLogList.Fn(Fields.COMPLETION_DATE)).Format = "G"
+        band.Columns(actLogList.Fn(Fields.Activity_Date)).Format = "G"
     End Sub
 End Class

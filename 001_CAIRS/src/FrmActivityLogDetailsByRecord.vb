@@ -39,7 +39,7 @@ Public Class FrmActivityLogDetailsByRecord
 
 		' "G" is the general date and long time pattern, so seconds are shown. This runs for every
 		' initialized row, so the same format is applied again each time.
-		m_Grid.DisplayLayout.Bands(0).Columns(activityLogSchema.Fn(UserActivityLogRecordDetailList.Fields.ActivityDate)).Format = "G"
+		m_Grid.DisplayLayout.Bands(0).Columns(activityLogSchema.Fn(UserActivityLogRecordDetailList.Fields.Activity_Date)).Format = "G"
 
 	End Sub
 End Class

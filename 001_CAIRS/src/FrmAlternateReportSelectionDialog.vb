@@ -85,7 +85,7 @@ Public Class FrmAlternateReportSelectionDialog
         ' together with the template action set.
         Me.TreeController.SwapCelltoRow = True
         Dim p_searchGroup As Search.Group = New Search.Group(Search.SearchOperator.And)
-        Dim p_field As String = SchTemplate.Fn(ReportConfigurationMain.Fields.SystemCategory, False)
+        Dim p_field As String = SchTemplate.Fn(ReportConfigurationMain.Fields.System_Category, False)
         p_searchGroup.AddItemToSearch(New Search.Item(p_field, "=", ReportType, DbType.Byte, "", Search.SimpleSqlFunctionType.None))
         Select Case ReportType
             Case ReportConfigurationMain.SystemCategory.CallBilling

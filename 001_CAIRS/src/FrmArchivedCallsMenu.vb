@@ -88,7 +88,7 @@ Public Class FrmArchivedCallsMenu
         MyBase.TreeControllerAfterDataLoaded(sender, e)
         Dim callListingSchema As Schema.View.CallRecordArchiveList = New Schema.View.CallRecordArchiveList
         'setting the call duration column formatting
-        Dim CallDurationColumn As String = callListingSchema.Fn(Schema.View.CallRecordArchiveList.Fields.CallDuration)
+        Dim CallDurationColumn As String = callListingSchema.Fn(Schema.View.CallRecordArchiveList.Fields.Call_Duration)
 
         ' The column is looked up by the schema's field name, so a renamed field changes which
         ' column gets formatted.

@@ -115,7 +115,7 @@ Public Class FrmAutoNumberMain
         ' second one cannot be added.
         showButtons = Not e.MaskBuilder.HasIncrementPart
 
-        ControlUtilities.UltraToolbar.ToolHelper.EnableRibbonActionsByGroup(CustomKeys.GroupIncrement, showButtons)
+        ToolHelper.EnableRibbonActionsByGroup(CustomKeys.GroupIncrement, showButtons)
 
     End Sub
 

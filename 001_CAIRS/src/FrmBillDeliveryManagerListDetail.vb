@@ -151,8 +151,8 @@ Public Class FrmBillDeliveryManagerListDetail
         Dim tbl As DataTable = summaryRow.RelatedDataRow.Table
         Dim sch As FrmBillDeliveryManagerListMain.ListSchema = New FrmBillDeliveryManagerListMain.ListSchema
         Dim bp As New BillingPeriod
-        bp.FiscalYear = summaryRow(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.FiscalYear, False)).ToString
-        bp.BillCyclePlanGuid = GuidHelper.ObjectToGuid(summaryRow(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.BillingCyclePlan, False)))
+        bp.FiscalYear = summaryRow(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.Fiscal_Year, False)).ToString
+        bp.BillCyclePlanGuid = GuidHelper.ObjectToGuid(summaryRow(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.BillingCyclePlanGUID, False)))
         bp.AccountCategory = StringManip.ObjectToString(summaryRow(sch.BillingAccountCategory.Fn(Unique.CAIRS.Common.Schema.BillingAccountCategory.Fields.Category, False)))
 
         ' The previous detail tree is disposed before the new one is built. Because the field is
@@ -187,8 +187,8 @@ Public Class FrmBillDeliveryManagerListDetail
             detailSearchGrp.AddGroupToSearch(globalSearchGrp)
         End If
 
-        detailSearchGrp.AddItemToSearch(New Item(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.FiscalYear, False), "=", p_billingPeriod.FiscalYear, DbType.String, sch.BilledHistory.TableName, SimpleSqlFunctionType.None))
-        detailSearchGrp.AddItemToSearch(New Item(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.BillingCyclePlan, False), "=", p_billingPeriod.BillCyclePlanGuid, DbType.Guid, sch.BilledHistory.TableName, SimpleSqlFunctionType.None))
+        detailSearchGrp.AddItemToSearch(New Item(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.Fiscal_Year, False), "=", p_billingPeriod.FiscalYear, DbType.String, sch.BilledHistory.TableName, SimpleSqlFunctionType.None))
+        detailSearchGrp.AddItemToSearch(New Item(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.BillingCyclePlanGUID, False), "=", p_billingPeriod.BillCyclePlanGuid, DbType.Guid, sch.BilledHistory.TableName, SimpleSqlFunctionType.None))
         ' An empty category becomes an IS NULL test rather than an equality test against an empty
         ' string.
         If p_billingPeriod.AccountCategory = String.Empty Then
@@ -267,8 +267,8 @@ Public Class FrmBillDeliveryManagerListDetail
         Dim lst As New List(Of BillingPeriod)
 
         Dim colSelected As DataColumn = tbl.Columns("Selected")
-        Dim colGuid As DataColumn = tbl.Columns(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.BillingCyclePlan, False))
-        Dim colFiscalYear As DataColumn = tbl.Columns(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.FiscalYear, False))
+        Dim colGuid As DataColumn = tbl.Columns(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.BillingCyclePlanGUID, False))
+        Dim colFiscalYear As DataColumn = tbl.Columns(sch.BilledHistory.Fn(Unique.CAIRS.Common.Schema.BilledHistory.Fields.Fiscal_Year, False))
         Dim colAccountCategory As DataColumn = tbl.Columns(sch.BillingAccountCategory.Fn(Unique.CAIRS.Common.Schema.BillingAccountCategory.Fields.Category, False))
         ' An empty list is returned when no row is ticked. The print and status workers then loop
         ' zero times.
@@ -352,7 +352,7 @@ Public Class FrmBillDeliveryManagerListDetail
         Dim baseFolderExists As Boolean = Me.IsPathValid(basePath)
         Dim sch As FrmBillDeliveryManagerListMain.ListSchema = New FrmBillDeliveryManagerListMain.ListSchema
         Dim tbl As DataTable = ds.Tables(0)
-        Dim colGuid As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.Fn(Unique.CAIRS.Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistory, False))
+        Dim colGuid As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.Fn(Unique.CAIRS.Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistoryGUID, False))
         Dim colAccountFolderPattern As DataColumn = tbl.Columns(sch.BillingAccountFolderAssoc.FnFakeAccountFolderName)
         Dim colBillFolderPattern As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.FnFakeBillFolderName)
 
@@ -431,7 +431,7 @@ Public Class FrmBillDeliveryManagerListDetail
 
         Dim sch As FrmBillDeliveryManagerListMain.ListSchema = New FrmBillDeliveryManagerListMain.ListSchema
         Dim tbl As DataTable = Me.m_treeDetail.PrimaryDataSet.Tables(0)
-        Dim colGuid As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.Fn(Unique.CAIRS.Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistory, False))
+        Dim colGuid As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.Fn(Unique.CAIRS.Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistoryGUID, False))
         Dim colFileExists As DataColumn = tbl.Columns(sch.BilledHistory.FnFakeFoundBillFile)
 
         ' Rows are matched by guid. Rows with no entry, for example rows of a newer period than
@@ -527,7 +527,7 @@ Public Class FrmBillDeliveryManagerListDetail
                 'Print the billing report
                 Dim ds As DataSet = DirectCast(ms.HashTable.Item("DataSet"), DataSet)
                 Dim tbl As DataTable = ds.Tables(0)
-                Dim colFolderPattern As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.Fn(Unique.CAIRS.Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistory, False))
+                Dim colFolderPattern As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.Fn(Unique.CAIRS.Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistoryGUID, False))
                 Dim colAccountFolderPattern As DataColumn = tbl.Columns(sch.BillingAccountFolderAssoc.FnFakeAccountFolderName)
                 Dim colBillFolderPattern As DataColumn = tbl.Columns(sch.BilledHistoryFolderAssoc.FnFakeBillFolderName)
                 For Each dr As DataRow In tbl.Rows

@@ -275,7 +275,7 @@ Public Class FrmBillDeliveryManagerListMain
 
         ' Every view is limited to the form's AccountType. CByte throws OverflowException if the
         ' enum value is above 255.
-        mainGroup.AddItemToSearch(New Item(schema.BillingAccount.Fn(BillingAccount.Fields.AccountType), "=", CByte(AccountType), DbType.Byte, schema.BillingAccount.TableName))
+        mainGroup.AddItemToSearch(New Item(schema.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Type), "=", CByte(AccountType), DbType.Byte, schema.BillingAccount.TableName))
         Select Case showKey
             Case CustomKeys.ShowReadyToPrint
                 mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.Printed), " IS ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
@@ -297,7 +297,7 @@ Public Class FrmBillDeliveryManagerListMain
         Select Case Me.SettingAccountCategory
             Case String.Empty
             Case Else
-                Dim catColumn As String = schema.BillingAccountCategory.Fn(BillingAccountCategory.Fields.Description)
+                Dim catColumn As String = schema.BillingAccountCategory.Fn(Unique.CAIRS.Common.Schema.BillingAccountCategory.Fields.Description)
                 mainGroup.AddItemToSearch(New Item(catColumn, "=", SettingAccountCategory, DbType.String, schema.BillingAccountCategory.TableName))
         End Select
 

@@ -26,7 +26,7 @@ Public Class FrmBillOverlayDetail
         ' An image that fails to load is reported, but loading still goes on to the base call.
         Try
             LoadImageControl(Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayImage, False), True, False))
-            Dim imageFileName As String = Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.ImageFileName, False), True, False).ToString
+            Dim imageFileName As String = Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_File_Name, False), True, False).ToString
             Me.bannerImage.BannerLabelText = "Attached Image - " & imageFileName
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
@@ -61,7 +61,7 @@ Public Class FrmBillOverlayDetail
             LoadImageControl(imageBytes)
             Dim bolo As New Unique.CAIRS.Common.Schema.BillOverlay
             Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayImage, False), True, False) = imageBytes
-            Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.ImageFileName, False), True, False) = imageFileName
+            Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_File_Name, False), True, False) = imageFileName
             Me.bannerImage.BannerLabelText = "Attached Image - " & imageFileName
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
@@ -72,7 +72,7 @@ Public Class FrmBillOverlayDetail
         Dim bolo As New Unique.CAIRS.Common.Schema.BillOverlay
         ' Image and file name are cleared together so they stay in step.
         Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayImage, False), True, False) = DBNull.Value
-        Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.ImageFileName, False), True, False) = DBNull.Value
+        Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_File_Name, False), True, False) = DBNull.Value
         Me.bannerImage.BannerLabelText = "Attached Image"
     End Sub
 

@@ -133,7 +133,7 @@ Partial Public Class FrmBillOverlayMain
         Dim GuidField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.GUID)
         Dim contentTypeField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.ContentType)
         Dim fontField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Font)
-        Dim fontSizeField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.FontSize)
+        Dim fontSizeField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Font_Size)
         Dim fontBoldField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Bold)
         Dim fontItalicField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Italic)
         Dim fontUnderlineField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Underline)

@@ -25,7 +25,7 @@ Public Class FrmBillReportEquipAndService
     ''' </summary>
     Private Function InitGrid(ByVal billHistoryGuid As System.Guid, ByVal actionKey As String, ByVal grdControl As GridControl, ByVal searchControl As GridSearchControl, ByVal searchControlText As String) As Boolean
         'Fill the grid with dataset
-        Dim model As New ModelState(actionKey)
+        Dim model As New Utilities.ModelState(actionKey)
 
         model.HashTable("GUID") = billHistoryGuid
         If Not TransferControl(model, Me, True) Then

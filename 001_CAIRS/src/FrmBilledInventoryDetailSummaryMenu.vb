@@ -115,7 +115,7 @@ Public Class FrmBilledInventoryDetailSummaryMenu
 			ref = m_myActions.DisplayList.SchemaRef
 			' The result is a comma-separated list of column names, billing year first and then
 			' month, which sets the grouping order.
-			Return ref.Fn(SchemaView.BilledInventoryDetail.Fields.BillingYear) & "," & ref.Fn(SchemaView.BilledInventoryDetail.Fields.BillingMonth)
+			Return ref.Fn(SchemaView.BilledInventoryDetail.Fields.Fiscal_Year) & "," & ref.Fn(SchemaView.BilledInventoryDetail.Fields.Fiscal_Month)
 		Else
 			Return MyBase.ViewGroupRelatedColumn(viewGroupName)
 		End If

@@ -74,7 +74,7 @@ Public Class FrmBillingAccountSettings : Implements IStandardDataForm
 
         ' Each exclusion row added in the grid is stamped with the account being edited, so the
         ' save writes it against that account.
-        e.rowManagerForNewRow.UpdateFieldIfFound(BillingAccountExcludeCallTypes.Fields.AccountGUID.ToString, Me.m_treeCallType.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(BillingAccountExcludeCallTypes.Fields.BillingAccountGUID.ToString, Me.m_treeCallType.PrimarySearchGuid)
 
     End Sub
 

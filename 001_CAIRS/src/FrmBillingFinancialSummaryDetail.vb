@@ -104,9 +104,9 @@ Class FrmBillingFinancialSummaryDetail
                                                             New Generic.UniqueActionSet("BillExecution.LIST.BillingCombinedFinancialSummary", Nothing, Nothing, Nothing, Nothing, Me.srchBills.BannerLabelText))
             Dim ls As New List(Of Unique.Utilities.UniqueModelStateItem)
 
-            Dim grpSearch As New Search.Group(SearchOperator.AND_Operator)
+            Dim grpSearch As New Search.Group(SearchOperator.AND)
 
-            Dim grpDate As New Search.Group(SearchOperator.AND_Operator)
+            Dim grpDate As New Search.Group(SearchOperator.AND)
             grpDate.AddItemToSearch(New Search.Item(fldDate, ">=", FromDate, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             grpDate.AddItemToSearch(New Search.Item(fldDate, "<=", ToDate, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             grpSearch.AddGroupToSearch(grpDate)

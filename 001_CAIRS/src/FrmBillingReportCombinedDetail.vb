@@ -66,7 +66,7 @@ Public Class FrmBillingReportCombinedDetail
         Return New DragDropSortedTreeRowHelper(args)
     End Function
     Private Function CreateSearchGroupItemType() As Unique.Utilities.Search.Group
-        Dim group As New Group(SearchOperator.OperatorAnd)
+        Dim group As New Group(SearchOperator.AND)
         Dim schMain As New ReportConfigurationMain()
         Dim sysCat As String = schMain.Fn(ReportConfigurationMain.Fields.fnREP_SYS_CATEGORY, False)
 

@@ -47,7 +47,7 @@ Public Class FrmBillingReportCombinedMain
     End Function
 
     Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails
-        m_frmMyDetails = New FrmBillingReportCombinedDetail(m_Toolbar.SettingsToolHelper.FormDisplayOptions())
+        m_frmMyDetails = New FrmBillingReportCombinedDetail(m_Toolbar.SettingsToolHelper.FormDisplayOptions)
         ' This runs after m_frmMyDetails is assigned because it sets DisablePreview on the details
         ' form; called earlier, that reference would be Nothing.
         LoadPreviewDisabledSetting()

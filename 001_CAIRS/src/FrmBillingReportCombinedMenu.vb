@@ -7,6 +7,15 @@ Imports CAIRS.ControlUtilities
 Public Class FrmBillingReportCombinedMenu
 	Inherits CAIRS.CAIRSMenuTreeForm
 
+    ''' <summary>
+    ''' The combined setups a menu entry shows (its display option, stored as DisplayOption): the
+    ''' account type of their accounts, with the values of Schema.BillingAccount.Account_Type.
+    ''' </summary>
+    Public Enum ScreenOption
+        OfficialCombined = Unique.CAIRS.Common.Schema.BillingAccount.Account_Type.Official
+        UnofficialCombined = Unique.CAIRS.Common.Schema.BillingAccount.Account_Type.Unofficial
+    End Enum
+
     'instance of actions
     Private Shared m_actions As BillingReportConfigurationMainCombined
 

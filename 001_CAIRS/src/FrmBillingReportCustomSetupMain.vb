@@ -118,7 +118,7 @@ Public Class FrmBillingReportCustomSetupMain
         MyBase.ShowForm_SetOtherDefaultFieldValues()
         ' New templates get the account type as their CpaNpa byte, which is the value the menu
         ' filters its list on; without it a new record would not show under its menu.
-        m_frmDetails.SetInitialFieldValue(m_actions.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.ReportConfigurationMain.Fields.CpaNpa), CType(AccountType, Byte))
+        m_frmDetails.CurrentFieldValue(m_actions.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.ReportConfigurationMain.Fields.CpaNpa), False) = CType(AccountType, Byte)
     End Sub
 
     Private Sub LoadPreviewDisabledSetting()

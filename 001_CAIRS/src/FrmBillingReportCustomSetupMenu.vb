@@ -12,6 +12,15 @@ Imports CAIRS.ControlUtilities.GridTreeController
 Public Class FrmBillingReportCustomSetupMenu
     Inherits CAIRSMenuTreeForm
 
+    ''' <summary>
+    ''' The setups a menu entry shows (its display option): the account type of their accounts, so the
+    ''' values are those of Schema.BillingAccount.Account_Type (FrmBillingReportCustomSetupMain reads it so).
+    ''' </summary>
+    Public Enum FormOption
+        Official = Unique.CAIRS.Common.Schema.BillingAccount.Account_Type.Official
+        Unofficial = Unique.CAIRS.Common.Schema.BillingAccount.Account_Type.Unofficial
+    End Enum
+
     Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
 
         ' This call is required by the Windows Form Designer.

@@ -133,7 +133,7 @@ Public Class FrmBillingRunMenu
     ''' </summary>
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Dim result_ As New ActionSecurityGroup(New BillingRun)
-        result_.AddActionClass(New BillingPeriod, "Standard Actions")
+        result_.AddActionClass(New Unique.CAIRS.Common.Actions.BillingPeriod, "Standard Actions")
         result_.AddActionClass(New BillingRunFinalize, "Finalize")
         result_.AddActionClass(New BillingRunAdjustRate, "Adjust Rate")
         result_.AddActionClass(New BillingAdministrator, "Billing Administrator")

@@ -43,7 +43,7 @@ Public Class FrmBillingSettingsMenu
             .ActionItems.List = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.List())
             .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem((New Common.Actions.SystemSettings.View()), MenuListHelper.EnableForRecordState.SelectedRow)
             .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.Update())
-            .ViewList.Add(Common.Schema.SystemSettings.Fields.Name.ToString())
+            .ViewList.Add(Common.Schema.SystemSettings.Fields.Setting_Name.ToString())
             ' The Default Customer Code group is added only when this setting is true; a missing
             ' setting counts as False.
             If Framework.SystemSetting.LoadStandard.GetBoolean("Use Enhanced Customer Codes", False) Then
@@ -106,7 +106,7 @@ Public Class FrmBillingSettingsMenu
         Dim GenericEdit As New Frm_SettingsSystemSettingsDetailsGenMenu(AddressOf Me.CallBack, Me.DisplayOptionForForm)
         Dim rsData As New Common.Schema.SystemSettings
         Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.SystemSettingsGUID)).Value))
-        Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Name)).Value))
+        Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Setting_Name)).Value))
         GenericEdit.ShowForm(groupGuid, name)
     End Sub
     ''' <summary>
@@ -119,7 +119,7 @@ Public Class FrmBillingSettingsMenu
         Dim searchItem As New List(Of Utilities.Search.Item)
         Dim rsData As New Common.Schema.SystemSettings
         searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.SettingType), "=", "Billing Settings"))
-        Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.None, searchItem)
+        Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND, searchItem)
         m_ModelState.HashTable.Add("SearchController_SearchGroup", searchGrp)
         grdPickList.InitControl(m_ModelState, False, True, True)
         Return True

@@ -57,7 +57,7 @@ Public Class FrmBuildingFrameDetails
         childBand.ParentRowSearchColumns.Add _
             (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.RowBlockGUID)))
         childBand.ParentRowSearchColumns.Add _
-            (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.ConnectionGroupGUID)))
+            (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.Connection_Group_GUID)))
         childBand.ParentRowSearchColumns.Add _
             (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.PinGUID)))
 

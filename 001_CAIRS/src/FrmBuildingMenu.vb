@@ -241,7 +241,7 @@ Public Class FrmBuildingMenu
             Case mc_BuildingPerSite
                 Return Schema.View.BuildingDisplayList.Fields.BuildingSiteLocationGUID.ToString
             Case mc_BuildingPerType
-                Return Schema.View.BuildingDisplayList.Fields.BuildingType.ToString
+                Return Schema.View.BuildingDisplayList.Fields.Building_Type.ToString
             Case Else
                 Return MyBase.ViewGroupRelatedColumn(viewGroupName)
         End Select

@@ -48,7 +48,7 @@ Public Class FrmBulkPhoneSearchTagDetail
     End Sub
     Private Sub BulkAddTag(title As String)
         ' Only a No answer cancels; any other result goes ahead with the bulk insert.
-        If ShowMessage("Add search tag, " & title & ", to all matching listings?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.No Then Exit Sub
+        If DisplayMessage.ShowMessage("Add search tag, " & title & ", to all matching listings?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.No Then Exit Sub
         PerformBulkAction("PhoneBookSearchFrequentListingTag.INSERT", title)
         ' The title is added to the list here, not in PerformBulkActionComplete, so it appears
         ' without waiting for the completion callback.
@@ -56,7 +56,7 @@ Public Class FrmBulkPhoneSearchTagDetail
     End Sub
 
     Private Sub BulkDeleteTag(title As String)
-        If ShowMessage("Remove search tag, " & title & ", from all matching listings?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.No Then Exit Sub
+        If DisplayMessage.ShowMessage("Remove search tag, " & title & ", from all matching listings?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.No Then Exit Sub
         PerformBulkAction("PhoneBookSearchFrequentListingTag.DELETE", title)
     End Sub
 
@@ -250,7 +250,7 @@ Public Class FrmBulkPhoneSearchTagDetail
             m_treeSearch.LoadDataAsync(modelStateItems)
             grdResults.LoadException = Nothing
         Catch ex As Exception
-            ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.[Error], "")
+            DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.[Error], "")
         End Try
     End Sub
 

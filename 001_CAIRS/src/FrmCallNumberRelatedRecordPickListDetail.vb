@@ -66,11 +66,11 @@ Partial Public Class FrmCallNumberRelatedRecordPickListDetail
         m_treeSets = Nothing
 
         'Create and initialize grid tree
-        Dim setManager As New SetManagement
+        Dim setManager As New Unique.CAIRS.Common.Actions.SetManagement
         m_treeSets = New ControlUtilities.GridTreeController.UniqueGridTreeController(Me.grdSets.UltraGrid, New ControlUtilities.Generic.UniqueActionSet(setManager.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
 
         Dim setListSchema As New SetManagementList()
-        Dim rootGroup As New Group(SearchOperator.None)
+        Dim rootGroup As New Group(SearchOperator.AND)
         ' Exact string match on the call number; the Cisco list matches on
         ' SchemaEligibilityPhoneNumber instead.
         rootGroup.AddItemToSearch(New Item(setListSchema.Fn(SetManagementList.Fields.TelephoneNumber, False), "=", m_lastCallNumber, DbType.String, "", SimpleSqlFunctionType.None))
@@ -100,7 +100,7 @@ Partial Public Class FrmCallNumberRelatedRecordPickListDetail
         Dim cellPhoneAction As New Unique.CAIRS.Common.Actions.CellPhone
         m_treeCellPhones = New ControlUtilities.GridTreeController.UniqueGridTreeController(grdCellPhones.UltraGrid, New ControlUtilities.Generic.UniqueActionSet(cellPhoneAction.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
 
-        Dim rootGroup As New Group(SearchOperator.None)
+        Dim rootGroup As New Group(SearchOperator.AND)
         rootGroup.AddItemToSearch(New Item(cellPhoneAction.DisplayList.FnTelephoneNumber(False), "=", m_lastCallNumber, DbType.String, "", SimpleSqlFunctionType.None))
 
         Dim parameters As New List(Of Unique.Utilities.UniqueModelStateItem)
@@ -127,7 +127,7 @@ Partial Public Class FrmCallNumberRelatedRecordPickListDetail
         m_treeCisco = New ControlUtilities.GridTreeController.UniqueGridTreeController(Me.grdCisco.UltraGrid, New ControlUtilities.Generic.UniqueActionSet(ciscoSetManager.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
 
         Dim ciscoSetListSchema As CiscoMenuList = (New Unique.CAIRS.Common.Display.Keys.CiscoPhone.DisplayList).SchemaRef
-        Dim rootGroup As New Group(SearchOperator.None)
+        Dim rootGroup As New Group(SearchOperator.AND)
         rootGroup.AddItemToSearch(New Item(ciscoSetListSchema.Fn(CiscoMenuList.Fields.SchemaEligibilityPhoneNumber, False), "=", m_lastCallNumber, DbType.String, "", SimpleSqlFunctionType.None))
 
         Dim parameters As New List(Of Unique.Utilities.UniqueModelStateItem)
@@ -158,7 +158,7 @@ Partial Public Class FrmCallNumberRelatedRecordPickListDetail
         m_treeAS5300 = New ControlUtilities.GridTreeController.UniqueGridTreeController(Me.grdAS5300.UltraGrid, New ControlUtilities.Generic.UniqueActionSet(AS5300SetManager.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
 
         Dim AS5300SetListSchema As AS5300MenuList = (New Unique.CAIRS.Common.Display.Keys.AS5300Phone.DisplayList).SchemaRef
-        Dim rootGroup As New Group(SearchOperator.None)
+        Dim rootGroup As New Group(SearchOperator.AND)
         rootGroup.AddItemToSearch(New Item(AS5300SetListSchema.Fn(AS5300MenuList.Fields.TelephoneNumber, False), "=", m_lastCallNumber, DbType.String, "", SimpleSqlFunctionType.None))
 
         Dim parameters As New List(Of Unique.Utilities.UniqueModelStateItem)

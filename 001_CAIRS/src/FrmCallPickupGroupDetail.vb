@@ -150,7 +150,7 @@ Public Class FrmCallPickupGroupDetail
         dt = ds.Tables(0)
         ' This expects Switch.SELECT to return at least one row. An unknown switch GUID gives an
         ' empty table and throws here. The stored value is read as a Byte before the enum cast.
-        Return CType(CByte(dt.Rows(0)(Unique.CAIRS.Common.Schema.Switch.Fields.SwitchType.ToString())), Unique.DTO.Table.Switch.SwitchType)
+        Return CType(CByte(dt.Rows(0)(Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Type.ToString())), Unique.DTO.Table.Switch.SwitchType)
     End Function
 
     Private Sub amcCallPickupGroup_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcCallPickupGroup.GridAfterCellUpdate

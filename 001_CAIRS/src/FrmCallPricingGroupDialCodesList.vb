@@ -51,7 +51,7 @@ Public Class FrmCallPricingGroupDialCodesList
 
         ' Child rows are limited to this form's pricing group and sorted by dial code.
         Dim searchColumn As String = UCECallDialRateZoneList.Fields.CallPricingGroupGUID.ToString
-        Dim searchGroup As New Group(SearchOperator.AND_Op)
+        Dim searchGroup As New Group(SearchOperator.AND)
         searchGroup.AddItemToSearch(New [Item](searchColumn, "=", m_CallPricingGroupGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
         rateItemBand.ParentRowSearchColumns.Add(New UniqueModelStateItem("SearchController_SearchGroup", searchGroup, DbType.Object, False))
         rateItemBand.ParentRowSearchColumns.Add(New UniqueModelStateItem("OrderByClause", "ORDER BY " & UCECallDialRateZoneList.Fields.DialCode.ToString, DbType.String, False))

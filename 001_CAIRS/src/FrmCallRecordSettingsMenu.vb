@@ -30,7 +30,7 @@ Public Class FrmCallRecordSettingsMenu
             .ActionItems.List = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.List())
             .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem((New Common.Actions.SystemSettings.View()), MenuListHelper.EnableForRecordState.SelectedRow)
             .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.Update())
-            .ViewList.Add(Common.Schema.SystemSettings.Fields.Name.ToString())
+            .ViewList.Add(Common.Schema.SystemSettings.Fields.Setting_Name.ToString())
         End With
         Return m_Settings
     End Function
@@ -42,7 +42,7 @@ Public Class FrmCallRecordSettingsMenu
         Dim GenericEdit As New Frm_SettingsSystemSettingsDetailsGenMenu(AddressOf Me.CallBack, Me.DisplayOptionForForm)
         Dim rsData As New Common.Schema.SystemSettings
         Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.SystemSettingsGUID)).Value))
-        Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Name)).Value))
+        Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Setting_Name)).Value))
         GenericEdit.ShowForm(groupGuid, name)
     End Sub
 
@@ -56,7 +56,7 @@ Public Class FrmCallRecordSettingsMenu
         Dim searchItem As New List(Of Utilities.Search.Item)
         Dim rsData As New Common.Schema.SystemSettings
         searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.SettingType), "=", "Call Records"))
-        Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.None, searchItem)
+        Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND, searchItem)
         m_ModelState.HashTable.Add("SearchController_SearchGroup", searchGrp)
         grdPickList.InitControl(m_ModelState, False, True, True)
         Return True

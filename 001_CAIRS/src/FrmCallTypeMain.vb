@@ -11,7 +11,7 @@ Partial Public Class FrmCallTypeMain
     End Class
 
     Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Int64, ByVal deleteFunction As DeleteRecordDelegate, Optional limitByDisplayOption As Boolean = False)
-        MyBase.New(p_callBack, New BillingAccount(), GetSettings(displayOption, limitByDisplayOption), deleteFunction)
+        MyBase.New(p_callBack, New Unique.CAIRS.Common.Actions.BillingAccount(), GetSettings(displayOption, limitByDisplayOption), deleteFunction)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()

@@ -180,7 +180,7 @@ Public Class FrmCallTypeMenu
          dataTable = fullDataset.Tables(0)
          ' The filter is built with the key column's own data type so the comparison matches. With
          ' zero or several matches singleRowDataSet stays Nothing, and only the key is sent.
-         Dim dataRows As DataRow() = dataTable.Select(SQLExpr(Me.PrimaryKeyFieldName, "=", recordValue, dataTable.Columns(Me.PrimaryKeyFieldName).DataType))
+         Dim dataRows As DataRow() = dataTable.Select(ADOMod.SQLExpr(Me.PrimaryKeyFieldName, "=", recordValue, dataTable.Columns(Me.PrimaryKeyFieldName).DataType))
          'If this is successful, dataRows should have a single row:
          If dataRows.Length = 1 Then
             'Create a singleRowDataSet based upon the selected row:

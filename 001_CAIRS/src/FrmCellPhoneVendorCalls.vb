@@ -136,7 +136,7 @@ Public Class FrmCellPhoneVendorCalls
         Dim constants = New List(Of UniqueModelStateItem)
         ' The phone-number filter is passed as a constant to the controller rather than entered
         ' through the search control.
-        constants.Add(UniqueModelStateItem.CreateForConstant(VariableConstants.SEARCHCONTROLLER_SEARCHGROUP, searchByGroup))
+        constants.Add(UniqueModelStateItem.CreateForConstant(Unique.CAIRS.Common.StateItems.SearchController.SearchGroup, searchByGroup))
         AddHandler m_treeUnbilled.AfterDataLoaded, AddressOf m_treeUnbilled_AfterDataLoaded
         m_treeUnbilled.LoadDataAsync(constants)
     End Sub
@@ -184,7 +184,7 @@ Public Class FrmCellPhoneVendorCalls
 
         'We are not setting up a search, this data is identified via optimizationInfo
         Dim constants = New List(Of UniqueModelStateItem)
-        constants.Add(UniqueModelStateItem.CreateForConstant(VariableConstants.SEARCHCONTROLLER_SEARCHGROUP, searchByGroup))
+        constants.Add(UniqueModelStateItem.CreateForConstant(Unique.CAIRS.Common.StateItems.SearchController.SearchGroup, searchByGroup))
         AddHandler m_treeBilled.AfterDataLoaded, AddressOf m_treeBilled_AfterDataLoaded
         m_treeBilled.LoadDataAsync(constants)
     End Sub

@@ -144,7 +144,7 @@ Partial Public Class FrmCiscoPhoneDetail
             If Not m_tdmToCiscoDetails.UpdateExistingSet Then
                 ReplaceExistingDtoWithConvertedDtoInModelState(dto)
             Else
-                Dim OverwriteFields = m_tdmToCiscoAssociatedData.GetOverwriteFieldsByFieldGroupName(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.Cisco.GroupNames.PhoneSettings.ToString())
+                Dim OverwriteFields = m_tdmToCiscoAssociatedData.GetOverwriteFieldsByFieldGroupName(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.Cisco.GroupNames.Main_.ToString())
                 UpdateExistingCiscoPhoneDtoWithAssociatedData(m_tdmToCiscoAssociatedData, OverwriteFields)
             End If
             Me.CleanupAfterAssociationsHaveBeenSet(dto, m_tdmToCiscoDetails.VoipData.SwitchGuid)

@@ -526,8 +526,8 @@ Partial Public Class FrmConfSetDetailsNew
         Dim dt As New DataTable("DeviceProperties_Summary")
 
         'row guids
-        Dim dirLineId As New DataColumn(DirectoryLine.Fields.ID.ToString(), GetType(Guid))
-        TransferPropertiesToColumn(DirectoryLine.Fields.ID.ToString(), dirLineId, True)
+        Dim dirLineId As New DataColumn(DirectoryLine.Fields.GUID.ToString(), GetType(Guid))
+        TransferPropertiesToColumn(DirectoryLine.Fields.GUID.ToString(), dirLineId, True)
         dt.Columns.Add(dirLineId)
 
         Dim setTypeGuid As New DataColumn(SetMain.Fields.SetTypeGuid.ToString(), GetType(System.Guid))

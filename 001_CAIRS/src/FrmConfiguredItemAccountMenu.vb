@@ -56,7 +56,7 @@ Public Class FrmConfiguredItemAccountMenu
             Dim group As New Group(SearchOperator.[AND])
             ' This AND group matches the view's AccountType column to the chosen type, compared as
             ' a byte.
-            group.AddItemToSearch(New Item(Unique.CAIRS.Common.Schema.View.ConfiguredItemByAccount.Fields.AccountType.ToString, "=", m_accountType, DbType.Byte, "", SimpleSqlFunctionType.None))
+            group.AddItemToSearch(New Item(Unique.CAIRS.Common.Schema.View.ConfiguredItemByAccount.Fields.Account_Type.ToString, "=", m_accountType, DbType.Byte, "", SimpleSqlFunctionType.None))
             customSearch.Add(New UniqueModelStateItem("SearchController_SearchGroup", group, DbType.Object, False))
         End If
     End Sub
@@ -71,12 +71,12 @@ Public Class FrmConfiguredItemAccountMenu
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Dim configuredItemByAccountGroup As New ActionSecurityGroup(New ConfiguredItemByAccount())
         configuredItemByAccountGroup.AddActionClass(New BilledAssignmentAccount(), "Accounts")
-        configuredItemByAccountGroup.AddActionClass(New EquipmentServiceAssignedItem(), "Equipment and Services")
+        configuredItemByAccountGroup.AddActionClass(New Unique.CAIRS.Common.Actions.EquipmentServiceAssignedItem(), "Equipment and Services")
         Return configuredItemByAccountGroup
     End Function
     Public Overrides ReadOnly Property PrimaryRecordSchemaForMetadata() As IClsDatabaseSchema
         Get
-            Return New BilledAssignment()
+            Return New Unique.CAIRS.Common.Schema.BilledAssignment()
         End Get
     End Property
     Private m_accountType As BillingAccount.Account_Type?

@@ -113,13 +113,13 @@ Public Class FrmConfiguredItemOverlappingAccountListDetail
     End Property
 
     Public Sub LoadListAsyncByAccountGuid(ByVal accountGuid As Guid)
-        Dim configuredItemLoadGroup As New Group(SearchOperator.Andop)
+        Dim configuredItemLoadGroup As New Group(SearchOperator.AND)
         ' Filters on Account_Guid equal to the given value, passed as a typed Guid parameter.
-        configuredItemLoadGroup.AddItemToSearch(New Item(ConfiguredItemByAccount.Fields.Account_Guid.ToString, "=", accountGuid, DbType.Guid))
+        configuredItemLoadGroup.AddItemToSearch(New Item(ConfiguredItemByAccount.Fields.BillingAccountGuid.ToString, "=", accountGuid, DbType.Guid))
 
         Dim modelState As New List(Of UniqueModelStateItem)
 
-        modelState.Add(UniqueModelStateItem.CreateForConstant(CAIRS.ControlUtilities.MVC.SearchController.SearchController_SearchGroup, configuredItemLoadGroup))
+        modelState.Add(UniqueModelStateItem.CreateForConstant(Unique.CAIRS.Common.StateItems.SearchController.SearchGroup, configuredItemLoadGroup))
         ' The load is asynchronous, so the grid may still be empty when this returns.
         MyBase.LoadListAsync(modelState)
     End Sub

@@ -4,7 +4,7 @@ Public Class FrmConnectionConnectivityReport
 
 #Region "Constructors"
 	Public Sub New()
-		MyBase.New(New Unique.CAIRS.ControlUtilities.Generic.UniqueActionSet("ConnectivityReport.LIST", Nothing, Nothing, Nothing, Nothing, "Connectivity Report"), True, True)
+		MyBase.New(New CAIRS.ControlUtilities.Generic.UniqueActionSet("ConnectivityReport.LIST", Nothing, Nothing, Nothing, Nothing, "Connectivity Report"), True, True)
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()

@@ -125,8 +125,8 @@ Public Class FrmConnectionManagePathRange
             m_dr = m_dt.Rows(0)
 
             m_scg = New View.ConnectionGroupPathRange
-            m_initialRange.StartValue = CInt(m_dr(m_scg.Fn(View.ConnectionGroupPathRange.Fields.StartPath)))
-            m_initialRange.EndValue = CInt(m_dr(m_scg.Fn(View.ConnectionGroupPathRange.Fields.EndPath)))
+            m_initialRange.StartValue = CInt(m_dr(m_scg.Fn(View.ConnectionGroupPathRange.Fields.Start_Path)))
+            m_initialRange.EndValue = CInt(m_dr(m_scg.Fn(View.ConnectionGroupPathRange.Fields.End_Path)))
 
             ' Only Modify and Delete fill in the current values. Add starts with both boxes blank.
             enumResults = True
@@ -156,7 +156,7 @@ Public Class FrmConnectionManagePathRange
 
             ' Keys and lookup names are dropped so they are never shown or edited. Columns that
             ' are not present are skipped.
-            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionGroupKey, False))
+            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionGroupGUID, False))
             LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionPathGUID, False))
             LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionID, False))
             LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionCategoryName, False))
@@ -262,13 +262,13 @@ Public Class FrmConnectionManagePathRange
         If m_actionType = EnumActionType.AddRange AndAlso dsToSave.Tables(0).Rows.Count = 0 Then
             drInsertDisplay = dsToSave.Tables(0).NewRow
             drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.ConnectionGroupKey)) = m_connectionGuid
-            drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.StartPath)) = range.StartValue
-            drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.EndPath)) = range.EndValue
+            drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.Start_Path)) = range.StartValue
+            drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.End_Path)) = range.EndValue
             dsToSave.Tables(0).Rows.Add(drInsertDisplay)
         Else
             drUpdate = dsToSave.Tables(0).Rows(0)
-            drUpdate(scv.Fn(View.ConnectionGroupPathRange.Fields.StartPath)) = range.StartValue
-            drUpdate(scv.Fn(View.ConnectionGroupPathRange.Fields.EndPath)) = range.EndValue
+            drUpdate(scv.Fn(View.ConnectionGroupPathRange.Fields.Start_Path)) = range.StartValue
+            drUpdate(scv.Fn(View.ConnectionGroupPathRange.Fields.End_Path)) = range.EndValue
         End If
 
         If initalAction Is Nothing = False Then 'Only apply changes if we actually added the connection group to the path.
@@ -342,8 +342,8 @@ Public Class FrmConnectionManagePathRange
             Try
                 .Cancelled = False
 
-                .StartValue = ControlUtilities.ComboBox.GetIntegerValue(Me.cboBeginPath, svcgpr.Fn(View.ConnectionGroupPathRange.Fields.StartPath))
-                .EndValue = ControlUtilities.ComboBox.GetIntegerValue(Me.cboEndPath, svcgpr.Fn(View.ConnectionGroupPathRange.Fields.EndPath))
+                .StartValue = ControlUtilities.ComboBox.GetIntegerValue(Me.cboBeginPath, svcgpr.Fn(View.ConnectionGroupPathRange.Fields.Start_Path))
+                .EndValue = ControlUtilities.ComboBox.GetIntegerValue(Me.cboEndPath, svcgpr.Fn(View.ConnectionGroupPathRange.Fields.End_Path))
 
                 WithinAcceptableRange(.StartValue, .EndValue, m_initialRange.StartValue, m_initialRange.EndValue, lblBeginPath.Text, lblEndPath.Text)
 

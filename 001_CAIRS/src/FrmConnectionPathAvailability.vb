@@ -29,6 +29,6 @@ Public Class FrmConnectionPathAvailability
     Public Overrides Function GuidFieldNameInGrid() As String
         ' The enum member name serves as the grid column identifying the selected path, so it must
         ' name a column present in this list.
-        Return CType(Schema.View.BuildingAssignmentList.Fields._connection_path_guid, Schema.View.BuildingAssignmentList.Fields).ToString()
+        Return CType(Schema.View.BuildingAssignmentList.Fields.PathGUID, Schema.View.BuildingAssignmentList.Fields).ToString()
     End Function
 End Class

@@ -1,7 +1,7 @@
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common
 Imports Unique.Utilities.Menu
-Imports Unique.CAIRS.ControlUtilities.Generic
+Imports CAIRS.ControlUtilities.Generic
 Imports Unique.DTO.Table
 ''' <summary>
 ''' <exclude/>

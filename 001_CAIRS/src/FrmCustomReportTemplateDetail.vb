@@ -256,7 +256,7 @@ Public Class FrmCustomReportTemplateDetail
             End If
         End If
 
-        Dim custRep = New Main(amcDetails.DisplayData)
+        Dim custRep = New Unique.CAIRS.Common.Helpers.Table.CustomReport.Main(amcDetails.DisplayData)
         ' Without a current row there is no SystemID or GUID to build from.
         If Not custRep.SetCurrentRowToFirstRow() Then
             DisplayMessage.ShowMessage(Me, "Could not find the main record reference.  Unable to export.", "Export Template failed", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)

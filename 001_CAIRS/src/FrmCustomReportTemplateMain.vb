@@ -79,7 +79,7 @@ Public Class FrmCustomReportTemplateMain
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.Single
+        m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.SingleLine
         ' Checks the Single Line button so the toolbar matches the initial m_borderStyle. If the
         ' default style changes, change this key with it.
         Me.ToolBar.UpdateToolCheckedValue(CustomKeys.GridLineStyle.SingleLine)
@@ -183,9 +183,9 @@ Public Class FrmCustomReportTemplateMain
 
         Select Case actionKey
             Case CustomKeys.GridLineStyle.SingleLine
-                Me.m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.Single
+                Me.m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.SingleLine
             Case CustomKeys.GridLineStyle.DoubleLine
-                Me.m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.Double
+                Me.m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.DoubleLine
             Case CustomKeys.GridLineStyle.None
                 Me.m_borderStyle = Unique.CAIRS.Common.Def.UIConcepts.Grid.Border.Style.None
 
@@ -300,7 +300,7 @@ Public Class FrmCustomReportTemplateMain
         MyBase.ShowForm_SetOtherDefaultFieldValues()
         ' Preselects the Display_Option drop list from the toolbar's display option, converted to
         ' Short as the foreign key value.
-        m_frmDetails.SetDropListSelectionByForeignKey(Common.Schema.CustomReportTemplateMain.Fields.Display_Option.ToString, CType(m_Toolbar.SettingsToolHelper.FormDisplayOptions, Short))
+        m_frmDetails.CurrentFieldValue(Common.Schema.CustomReportTemplateMain.Fields.Display_Option.ToString, False) = CType(m_Toolbar.SettingsToolHelper.FormDisplayOptions, Short)
     End Sub
 
     Private WithEvents m_frmTemplateDetail As FrmCustomReportTemplateDetail

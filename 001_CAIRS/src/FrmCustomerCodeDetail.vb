@@ -15,7 +15,7 @@ Public Class FrmCustomerCodeDetail
 #Region "Construction and Form Management"
 
     Public Sub New()
-        MyBase.New(CType(New BillingCustomerCode, IActionBasic), Nothing, False)
+        MyBase.New(CType(New Unique.CAIRS.Common.Actions.BillingCustomerCode, IActionBasic), Nothing, False)
 
         ' This call is required by the Windows Form Designer.
         Me.InitializeComponent()
@@ -71,7 +71,7 @@ Public Class FrmCustomerCodeDetail
     Private Sub LoadRelatedAccountsAsync(ByVal detailRecordGuid As Guid)
         ' Accounts are keyed by the BilledAssignment_GUID in the model state, not by
         ' detailRecordGuid.
-        Dim guidAssignedBillingTarget As Guid = GuidHelper.ObjectToGuid(m_modelState.HashTable("BilledAssignment_GUID"))
+        Dim guidAssignedBillingTarget As Guid = Utilities.GuidHelper.ObjectToGuid(m_modelState.HashTable("BilledAssignment_GUID"))
 
         AccountManagementControl1.AllChargesCaption = "All Charges"
         AccountManagementControl1.IncludeAllChargeTypes = True
@@ -98,7 +98,7 @@ Public Class FrmCustomerCodeDetail
 
     Private Sub LoadRelatedNumbersAsync(ByVal detailRecordGuid As Guid)
         ' Create the grid tree
-        ObjectHelper.DisposeExistingObject(m_treeRelatedNumbers)
+        Utilities.ObjectHelper.DisposeExistingObject(m_treeRelatedNumbers)
         m_treeRelatedNumbers = Nothing
 
         Dim asModule As New ControlUtilities.Generic. _
@@ -112,7 +112,7 @@ Public Class FrmCustomerCodeDetail
 
         ' Retrieve the data & fill the tree.
         Dim baRelatedNumbers As New Schema.BilledAssignment
-        Dim sgRelatedNumbers As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndConditional)
+        Dim sgRelatedNumbers As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
         sgRelatedNumbers.AddItemToSearch(New Utilities.Search.Item(baRelatedNumbers.Fn(Schema.BilledAssignment.Fields.GuidBilledNameOrNumber, False), "=", detailRecordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
         Dim lstModelState As New List(Of Utilities.UniqueModelStateItem)
@@ -156,7 +156,7 @@ Public Class FrmCustomerCodeDetail
         m_hsAdded = New HashSet(Of Guid)
         ' The old controller is disposed before replacement, so a reload does not leave two
         ' controllers on the same grid.
-        ObjectHelper.DisposeExistingObject(m_treeUnassignedNumbers)
+        Utilities.ObjectHelper.DisposeExistingObject(m_treeUnassignedNumbers)
         m_treeUnassignedNumbers = Nothing
 
         Dim asModule As New ControlUtilities.Generic. _
@@ -165,7 +165,7 @@ Public Class FrmCustomerCodeDetail
 
         ' Retrieve the data & fill the tree.
         Dim baByCustomerCode As New BilledAssignment
-        Dim sgByCustomerCode As New Utilities.Search.Group(Utilities.Search.SearchOperator.AndConditional)
+        Dim sgByCustomerCode As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
 
         ' A row counts as unassigned when its GuidBilledNameOrNumber is null.
         sgByCustomerCode.AddItemToSearch(Utilities.Search.Item.NewIsNullSearch(baByCustomerCode.Fn(BilledAssignment.Fields.GuidBilledNameOrNumber, False), True))
@@ -176,7 +176,7 @@ Public Class FrmCustomerCodeDetail
         If Not ShouldSearchAllItemTypes Then
             sgByCustomerCode.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Building, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
         Else
-            Dim sgPhoneTypes As New Utilities.Search.Group(Utilities.Search.SearchOperator.OrConditional)
+            Dim sgPhoneTypes As New Utilities.Search.Group(Utilities.Search.SearchOperator.OR)
 
             sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Building, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
             sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Director, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
@@ -236,7 +236,7 @@ Public Class FrmCustomerCodeDetail
         End If
 
         Dim drFromGrid As DataRow = e.RowManager.RelatedDataRow
-        Dim guidFromGrid As Guid = GuidHelper.ObjectToGuid(drFromGrid("GUID"))
+        Dim guidFromGrid As Guid = Utilities.GuidHelper.ObjectToGuid(drFromGrid("GUID"))
 
         ' Add returns False for a GUID already taken from the unassigned grid, so one row cannot
         ' be added twice before saving. The set is rebuilt whenever the unassigned list reloads.

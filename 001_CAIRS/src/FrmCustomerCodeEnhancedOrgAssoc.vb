@@ -40,7 +40,7 @@ Public Class FrmCustomerCodeEnhancedOrgAssoc
     Private Sub TreeController_AfterRowAdded(sender As System.Object, e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs)
         ' A new row gets the current customer code (SearchGuid) as its owner. The name column
         ' shows placeholder text until the record is saved.
-        e.rowManagerForNewRow.UpdateFieldIfFound(CustomerCodeOrganizationAssoc.Fields.CustomerCodeId.ToString, SearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(CustomerCodeOrganizationAssoc.Fields.CustomerCodeGUID.ToString, SearchGuid)
         e.rowManagerForNewRow.UpdateFieldIfFound(OrgData.Fields.OrgName.ToString, "<Save to display selected " & OrgData.Fields.OrgName.ToString & ">")
     End Sub
 End Class

@@ -72,7 +72,7 @@ Public Class FrmCustomerCodeMenu
     End Function
 
     Public Shared Function RelatedActions() As IActionSecurityGroup
-        Dim a As New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New BillingCustomerCode)
+        Dim a As New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New Unique.CAIRS.Common.Actions.BillingCustomerCode)
         Return a
     End Function
 

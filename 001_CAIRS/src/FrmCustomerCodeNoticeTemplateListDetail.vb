@@ -31,7 +31,7 @@ Public Class FrmCustomerCodeNoticeTemplateListDetail
     End Function
 
     Protected Overrides Function EditRecordActionset() As ControlUtilities.Generic.UniqueActionSet
-        Return New ControlUtilities.Generic.UniqueActionSet(New CustomerCodeNoticeMain, "Edit Customer Code Notice")
+        Return New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.CustomerCodeNoticeMain, "Edit Customer Code Notice")
     End Function
 
     Public Sub AddNewNotice()

@@ -138,9 +138,9 @@ Public Class FrmDSNListMain
     ''' default that FrmDSNMain sets on new records.
     ''' </summary>
     Private Sub m_treeDetails_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeDetails.AfterRowAdded
-        Dim fnRegionId As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.RegionId)
-        Dim fnStateProvinceID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.StateProvinceId)
-        Dim fnCountryID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.CountryId)
+        Dim fnRegionId As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.RegionGUID)
+        Dim fnStateProvinceID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.StateGUID)
+        Dim fnCountryID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.CountryGUID)
 
 
         e.rowManagerForNewRow.UpdateFieldIfFound(fnRegionId, False)

@@ -98,7 +98,7 @@ Partial Public Class FrmDSNMain
 
         MyBase.ShowForm_SetOtherDefaultFieldValues()
         If m_frmDetails.IsNewRecord Then
-            Dim fnCountryID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.CountryId)
+            Dim fnCountryID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.CountryGUID)
             m_frmDetails.amcDetails.CurrentFieldValue(fnCountryID, False, False, False) = True
         End If
     End Sub

@@ -14,13 +14,13 @@ Public Class FrmDupExistingSets
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
         If dnList.GetType Is GetType(List(Of Unique.Lib.Model.Display.TdmToVoip.As5300PhoneNumberList)) Then
-            _switchType = Unique.DTO.Table.Switch.SwitchType.As5300CallAccount
+            _switchType = Unique.DTO.Table.Switch.SwitchType.AS5300
             ' The data source must be bound before the setup calls, because Bands(0) only gets its
             ' columns from the bound list.
             gridMain.DataSource = CType(dnList, List(Of Unique.Lib.Model.Display.TdmToVoip.As5300PhoneNumberList))
             SetupAs5300Grid()
         Else
-            _switchType = Unique.DTO.Table.Switch.SwitchType.CiscoSwitch
+            _switchType = Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager
             gridMain.DataSource = CType(dnList, List(Of Unique.Lib.Model.Display.TdmToVoip.CiscoPhoneNumberList))
             SetupCiscoGrid()
         End If
@@ -150,10 +150,10 @@ Public Class FrmDupExistingSets
 
         ' These cell keys must match the property names of the list type chosen in the
         ' constructor.
-        If _switchType = Unique.DTO.Table.Switch.SwitchType.As5300CallAccount Then
+        If _switchType = Unique.DTO.Table.Switch.SwitchType.AS5300 Then
             _SelectedGuid = row.Cells("As5300PhoneGUID").Value.ToString
             SelectedDn = row.Cells("UserDirectoryNumber").Value.ToString
-        ElseIf _switchType = Unique.DTO.Table.Switch.SwitchType.CiscoSwitch Then
+        ElseIf _switchType = Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager Then
             _SelectedGuid = row.Cells("CiscoPhoneGUID").Value.ToString
             SelectedDn = row.Cells("DirectoryNumber").Value.ToString
         End If

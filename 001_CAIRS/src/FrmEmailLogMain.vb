@@ -66,7 +66,7 @@ Public Class FrmEmailLogMain
                 ' The transfer follows this call whatever SaveAll returns.
                 Me.SaveAll(False)
                 modelState.HashTable.Add("DataTable", table)
-                ControlUtilities.WinController.TransferControl(modelState, Me, True)
+                WinController.TransferControl(modelState, Me, True)
                 RefreshForm()
             Case Else
                 MyBase.ManageCustomActions(sender, e)

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 Imports Unique.WPFToolKit.WPFForm
 Imports Unique.DTO.Table.EmailTemplate
 Imports Unique.CAIRS.UI
@@ -32,7 +33,7 @@ Public Class FrmEmailTemplateMenu
         ViewModel.GUID = Utilities.GuidHelper.ObjectToGuid(row.Cells(EmailTemplate.fn(Common.Schema.EmailTemplate.Fields.GUID)).Value)
         ViewModel.Body = Utilities.StringManip.ObjectToString(row.Cells(EmailTemplate.fn(Common.Schema.EmailTemplate.Fields.Body)).Value)
         ViewModel.Subject = Utilities.StringManip.ObjectToString(row.Cells(EmailTemplate.fn(Common.Schema.EmailTemplate.Fields.Subject)).Value)
-        ViewModel.EventID = Utilities.StringManip.ObjectToString(row.Cells(EmailTemplate.fn(Common.Schema.EmailTemplate.Fields.EventType)).Value)
+        ViewModel.EventID = Utilities.StringManip.ObjectToString(row.Cells(EmailTemplate.fn(Common.Schema.EmailTemplate.Fields.Event)).Value)
         ' For example, EventID "X" gives the caption "Email Notification Template: X".
         ViewModel.EventName = "Email Notification Template: " & ViewModel.EventID
         ViewModel.IsEnabled = Utilities.ConvHelper.TryBoolean(row.Cells(EmailTemplate.fn(Common.Schema.EmailTemplate.Fields.Enabled)).Value, True)

@@ -36,9 +36,9 @@ Public Class FrmEquipmentAndGlobalServicesGlobalChangeDetail
       ' This only acts on edits to the vendor column; edits to other columns are ignored.
       If e.Column Is e.Column.ParentCollection.Item(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.VendorGuId)) Then
          'Vendor has changed. Need to copy it into all rows with the same billableCostGuid.
-         Dim billableCostGUID As Guid = GuidHelper.ObjectToGuid(Me.m_treeController.UltraGridRef.Rows(e.Row.Index).Cells(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.BillableCostGuId)).Value)
+         Dim billableCostGUID As Guid = GuidHelper.ObjectToGuid(Me.m_treeController.UltraGridRef.Rows(e.Row.Index).Cells(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.EquipmentServiceMainGUID)).Value)
          'Get all rows with the same billableCostGUID
-         Dim drList As DataRow() = dt.Select(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.BillableCostGuId) & "='" & billableCostGUID.ToString & "'")
+         Dim drList As DataRow() = dt.Select(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.EquipmentServiceMainGUID) & "='" & billableCostGUID.ToString & "'")
          'Set the VendorGUID into all these rows.
          Dim vendorGUID = Me.m_treeController.UltraGridRef.Rows(e.Row.Index).Cells(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.VendorGuId)).Value
          For Each dr As DataRow In drList
@@ -66,7 +66,7 @@ Public Class FrmEquipmentAndGlobalServicesGlobalChangeDetail
       For i As Integer = m_lastDataBlockIndex To dt.Rows.Count - 1
          Dim vendorGUID As Object
          ' Rows whose billable cost has no recorded change keep the vendor they were loaded with.
-         If m_dictChanges_BillableCostGUID_VendorGUID.TryGetValue(CType(dt.Rows(i)(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.BillableCostGuId)), Guid), vendorGUID) Then
+         If m_dictChanges_BillableCostGUID_VendorGUID.TryGetValue(CType(dt.Rows(i)(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.EquipmentServiceMainGUID)), Guid), vendorGUID) Then
             dt.Rows(i)(sch.Fn(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.VendorGuid)) = vendorGUID
          End If
       Next

@@ -65,10 +65,10 @@ Public Class FrmEquipmentAndGlobalServicesGlobalChangeMain
       Dim sg As New Search.Group
       ' The list is restricted to rows whose ServiceType matches this form's mode. The flag is
       ' also passed as its own state item.
-      sg.AddItemToSearch(New Item(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.ServiceType.ToString, "=", m_IsServiceType, Data.DbType.Boolean))
+      sg.AddItemToSearch(New Item(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.Is_Service_Type.ToString, "=", m_IsServiceType, Data.DbType.Boolean))
       Dim hashStateinfo As New List(Of UniqueModelStateItem)
       hashStateinfo.Add(New UniqueModelStateItem(ModelState.Key_SearchController_SearchGroup, sg, Data.DbType.Object, False))
-      hashStateinfo.Add(New UniqueModelStateItem(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.ServiceType.ToString, Me.m_IsServiceType, Data.DbType.Object, False))
+      hashStateinfo.Add(New UniqueModelStateItem(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemGlobalEdit.Fields.Is_Service_Type.ToString, Me.m_IsServiceType, Data.DbType.Object, False))
       Return MyBase.ShowForm(hashStateinfo)
    End Function
 

@@ -57,7 +57,7 @@ Public Class FrmEquipmentAndServiceDetails
         MyBase.LoadDetails_BuildModel()
         ' Called after the base builds the model, so the hash table already exists when
         ' IsServiceType is added.
-        Me.m_modelState.HashTable.Add(Common.Schema.EquipmentServiceType.Fields.IsService.ToString, Me.IsServiceType)
+        Me.m_modelState.HashTable.Add(Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString, Me.IsServiceType)
     End Sub
 
     ''' <summary>

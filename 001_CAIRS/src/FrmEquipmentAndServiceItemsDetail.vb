@@ -36,7 +36,7 @@ Public Class FrmEquipmentAndServiceItemsDetail
         GridSearchControl1.BannerImage = My.Resources.Images.E_S_24
 
         '' If billable cost inventory policy is None, then hide the display of Inventory Policy Column.
-        If BillableCostInventoryPolicy = EquipmentServiceType.InventoryPolicy.None Then
+        If BillableCostInventoryPolicy = EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
             With GridControl1.uGrid.DisplayLayout.Bands(0)
                 .Columns(EquipmentServiceItem.Fields.UseQty.ToString).Hidden = True
             End With
@@ -56,7 +56,7 @@ Public Class FrmEquipmentAndServiceItemsDetail
     Private Sub m_treeControl_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeControl.AfterRowAdded
         If e.uniqueBand Is m_treeControl.PrimaryBand Then
             e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString, m_treeControl.PrimarySearchGuid)
-            e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Status.ToString, EquipmentServiceItem.ItemStatus.Active)
+            e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Status.ToString, Unique.DTO.Table.EquipmentServiceItem.ItemStatus.Existing)
             e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.UseQty.ToString, 1) ' By Default when a new item is created set the UseQty value to 1
             e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Description.ToString, "Automatic By Setting")
         End If
@@ -91,13 +91,13 @@ Public Class FrmEquipmentAndServiceItemsDetail
         Get
             ' The stored policy must fit in a byte before it becomes the enum, or CByte throws an
             ' OverflowException.
-            Return CByte(BillableCostTypeRecord(EquipmentServiceType.Fields.InventoryPolicy.ToString))
+            Return CByte(BillableCostTypeRecord(EquipmentServiceType.Fields.Inventory_Policy.ToString))
         End Get
     End Property
 
     Friend Shared ReadOnly Property BillableCostInventoryPolicy(drBillableCostType As DataRow) As EquipmentServiceType.InventoryPolicy
         Get
-            Return CByte(drBillableCostType(EquipmentServiceType.Fields.InventoryPolicy.ToString))
+            Return CByte(drBillableCostType(EquipmentServiceType.Fields.Inventory_Policy.ToString))
         End Get
     End Property
 
@@ -119,7 +119,7 @@ Public Class FrmEquipmentAndServiceItemsDetail
         Dim dt = dsBillableCost.Tables("EquipmentServiceType")
         ' Exactly one type row must match. Debug.Assert checks this only in debug builds, and when
         ' nothing matches, a(0) throws.
-        Dim a = dt.Select(SQLExpr(EquipmentServiceType.Fields.EquipmentServiceTypeGUID.ToString(), myBillableCostTypeGUID.ToString(), True, "=", False, "", True))
+        Dim a = dt.Select(Unique.Utilities.ADOMod.SQLExpr(EquipmentServiceType.Fields.GUID.ToString(), myBillableCostTypeGUID.ToString(), True, "=", False, "", True))
         Debug.Assert(a.Count = 1)
         Return a(0)
     End Function

@@ -33,7 +33,7 @@ Public Class FrmEquipmentAndServiceTypeDetails
 
         ' Hashtable.Add throws if the base model already holds the IsService key, so this must
         ' stay the only place it is added.
-        m_modelState.HashTable.Add(EquipmentServiceType.Fields.IsService.ToString, IsServiceType)
+        m_modelState.HashTable.Add(EquipmentServiceType.Fields.Is_Service_Type.ToString, IsServiceType)
     End Sub
 
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
@@ -57,13 +57,13 @@ Public Class FrmEquipmentAndServiceTypeDetails
     ''' is rebuilt from that value. A null or unreadable value counts as None.
     ''' </summary>
     Private Sub m_grdBillableType_AfterCellCancelUpdate(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grdAMC.AfterCellCancelUpdate
-        If e.Cell.Column.Key = EquipmentServiceType.Fields.InventoryPolicy.ToString Then
+        If e.Cell.Column.Key = EquipmentServiceType.Fields.Inventory_Policy.ToString Then
             Dim lValue As Byte? = ConvHelper.TryByte(e.Cell.Value)
-            If Not lValue.HasValue OrElse lValue.Value = EquipmentServiceType.InventoryPolicy.None Then
-                e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.None), False)
-                e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.None)
+            If Not lValue.HasValue OrElse lValue.Value = EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
+                e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity), False)
+                e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity)
             Else
-                e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.ManageInventory)
+                e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity)
             End If
         End If
     End Sub
@@ -73,14 +73,14 @@ Public Class FrmEquipmentAndServiceTypeDetails
     ''' value.
     ''' </summary>
     Private Sub m_grdBillableType_CellChange(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grdAMC.CellChange
-        If e.Cell.Column.Key = EquipmentServiceType.Fields.InventoryPolicy.ToString Then
+        If e.Cell.Column.Key = EquipmentServiceType.Fields.Inventory_Policy.ToString Then
             Dim lEditor As EmbeddableEditorBase = e.Cell.EditorResolved
             If Not lEditor Is Nothing Then
                 If IsNoneInventoryPolicy(lEditor.CurrentEditText) Then
-                    e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.None), False)
-                    e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.None)
+                    e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity), False)
+                    e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity)
                 Else
-                    e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.ManageInventory)
+                    e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity)
                 End If
             End If
         End If
@@ -91,7 +91,7 @@ Public Class FrmEquipmentAndServiceTypeDetails
     ''' counts as None.
     ''' </summary>
     Private Function IsNoneInventoryPolicy(ByVal policyName As String) As Boolean
-        If policyName = String.Empty OrElse policyName = Replace(EquipmentServiceType.InventoryPolicy.None.ToString, "_", " ") Then
+        If policyName = String.Empty OrElse policyName = Replace(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity.ToString, "_", " ") Then
             Return True
         Else
             Return False
@@ -104,12 +104,12 @@ Public Class FrmEquipmentAndServiceTypeDetails
     ''' empty list is returned.
     ''' </summary>
     Private Function GetValueList(ByVal inventory_policy As EquipmentServiceType.InventoryPolicy) As IValueList
-        Dim lTableName As String = Displays.DropDownTableName(EquipmentServiceType.Fields.ReturnPolicy.ToString)
+        Dim lTableName As String = Displays.DropDownTableName(EquipmentServiceType.Fields.Return_Policy.ToString)
         If amcDetails.DisplayData.Tables.Contains(lTableName) Then
             Dim lTable As New DataTable
             lTable = amcDetails.DisplayData.Tables(lTableName).Copy
             'if not manage inventory delete it
-            If inventory_policy = EquipmentServiceType.InventoryPolicy.None Then
+            If inventory_policy = EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
                 lTable.Rows.RemoveAt(1)
             End If
             Return Displays.BuildDropdownFromDataTable(lTable, Nothing, ColumnStyle.Default)

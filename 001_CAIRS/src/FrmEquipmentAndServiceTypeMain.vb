@@ -51,7 +51,7 @@ Public Class FrmEquipmentAndServiceTypeMain
     Protected Overrides Sub ShowForm_SetOtherDefaultFieldValues()
         ' This needs m_menuItem from the public constructor; the private one leaves it Nothing.
         Dim isService As Boolean = m_menuItem.FormDisplayOption = 1
-        m_frmDetails(EquipmentServiceType.Fields.IsService.ToString, False, False) = isService
+        m_frmDetails(EquipmentServiceType.Fields.Is_Service_Type.ToString, False, False) = isService
     End Sub
 
     Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails

@@ -114,7 +114,7 @@ Public Class FrmEquipmentAndServicesMain
                 '' Check If Inventory Policy is other than None Then only ask its items are associated.
                 ''
                 Dim inventoryPolicy = FrmEquipmentAndServiceItemsDetail.BillableCostInventoryPolicy(m_frmDetails.DataSetInModel)
-                If inventoryPolicy <> Unique.CAIRS.Common.Schema.EquipmentServiceType.InventoryPolicy.None Then
+                If inventoryPolicy <> Unique.CAIRS.Common.Schema.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
                     Dim result = DisplayMessage.ShowMessage("For the selected inventory policy, at least 1 item must exist in order to assign this " &
                                                         "equipment or service.  Would you like to create an item now?",
                                                         MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Nothing)

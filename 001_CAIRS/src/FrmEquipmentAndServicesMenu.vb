@@ -241,7 +241,7 @@ Public Class FrmEquipmentAndServicesMenu
     End Sub
 
     Private Function ReturnIsServiceTypeBillableCostModelKey() As UniqueModelStateItem
-        Return New UniqueModelStateItem(Unique.CAIRS.Common.Schema.EquipmentServiceType.Fields.IsService.ToString, IsServiceType, DbType.Boolean)
+        Return New UniqueModelStateItem(Unique.CAIRS.Common.Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString, IsServiceType, DbType.Boolean)
     End Function
 
     Private Sub AddClientSearchIfNeeded(ByVal customSearch As List(Of UniqueModelStateItem), _

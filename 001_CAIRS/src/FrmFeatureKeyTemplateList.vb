@@ -48,7 +48,7 @@ Public Class FrmFeatureKeyTemplateList
 
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         ' The row must carry a SwitchType cell whose value converts to the switch type enum.
-        Dim type As Unique.DTO.Table.Switch.SwitchType = CType(row.Cells(Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.SwitchType.ToString()).Value, Unique.DTO.Table.Switch.SwitchType)
+        Dim type As Unique.DTO.Table.Switch.SwitchType = CType(row.Cells(Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.Switch_Type.ToString()).Value, Unique.DTO.Table.Switch.SwitchType)
         Dim frm As New FrmFeatureKeyMapListMain(type)
         ' Shown asynchronously, so this list stays usable.
         frm.ShowFormAsync()

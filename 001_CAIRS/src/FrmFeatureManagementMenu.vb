@@ -101,7 +101,7 @@ Public Class FrmFeatureManagementMenu
     Private WithEvents m_treeController As UniqueGridTreeController
     Public Overrides ReadOnly Property PrimaryRecordSchemaForMetadata() As IClsDatabaseSchema
         Get
-            Return New SwitchFeature
+            Return New Unique.CAIRS.Common.Schema.SwitchFeature
         End Get
     End Property
 

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 ''' <summary>
 ''' Edit form for one feature package. General shows the details form. Features opens a checklist
 ''' child form, which is always expected at MdiChildren(1) as FrmFeatPkgFeats.

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 ''' <summary>
 ''' List of feature packages. It remembers the last grouping so it can be reapplied after a save
 ''' refreshes the list.
@@ -50,7 +51,7 @@ Public Class FrmFeaturePkgList
         rtn.ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("FeaturePackages.INSERT.BEGIN", -1, Nothing)
 
         'Required for the simple list 
-        rtn.ViewList.Add(CAIRS.Common.Schema.View.FeatPkgFeatures.Fields.SWITCH_MODEL.ToString)
+        rtn.ViewList.Add(Common.Schema.View.FeatPkgFeatures.Fields.SwitchType.ToString)
 
         Return rtn
     End Function

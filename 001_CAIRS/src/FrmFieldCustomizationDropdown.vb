@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 Imports Unique.CAIRS.Common.Schema
 Imports CAIRS.ControlUtilities
 Imports CAIRS.ControlUtilities.UltraToolbar
@@ -42,7 +43,7 @@ Public Class FrmFieldCustomizationDropdown
     Private Sub m_treeController_AfterRowAdded(sender As Object, e As GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
         ' If the model state holds no GUID, Nothing converts to Guid.Empty.
         Dim addedGUID As Guid = m_treeController.PrimaryBand.InitialModelState.HashTable("GUID")
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.CustomDropdownFieldValues.Fields.FieldCustomization_GUID.ToString, addedGUID)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.CustomDropdownFieldValues.Fields.CustomDropdownMainGUID.ToString, addedGUID)
     End Sub
 
     ''' <summary>

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 Imports Unique.CAIRS.Common.Schema
 Imports CAIRS.ControlUtilities
 Imports CAIRS.ControlUtilities.UltraToolbar

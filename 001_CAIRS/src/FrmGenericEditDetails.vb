@@ -1301,6 +1301,9 @@ Partial Public Class FrmGenericEditDetails
     ''' </summary>
     Friend Property HasTdmToVoipChanges As Boolean
 
+    ''' <summary>The display option of the window that shows this form (its ribbon's FormDisplayOptions).</summary>
+    Public Property FormDisplayOption As Long
+
 
     ''' <summary>
     ''' This property is used to determine if we should be saving the AccountInfo data.

@@ -16,7 +16,7 @@ Public Class FrmGenericOrderListDetail
     Private Property IsTroubleType As Boolean
     Public Overrides Sub EditRecord(rowManager As UniqueRowManager)
         'This dialog needs to know the Related DataRow!
-        Dim FieldName = Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.IsTroubleType.ToString
+        Dim FieldName = Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.IsTroubleTicket.ToString
         ' Lists whose rows lack the trouble-type column open every record as a work order rather
         ' than a trouble report.
         If rowManager.RelatedDataRow.Table.Columns.Contains(FieldName) Then

@@ -62,7 +62,7 @@ Public Class FrmGlobalSearchSettings
                        </ol>
                    </div>
                </Div>
-        Unique.Utilities.DisplayMessage.ShowHTML("Solr Mirrors", xDiv, 400, 600, Nothing, FormWindowState.Normal, False)
+        DisplayMessage.ShowHTML("Solr Mirrors", xDiv, 400, 600, Nothing, FormWindowState.Normal, False)
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click

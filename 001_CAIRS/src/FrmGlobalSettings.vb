@@ -20,7 +20,7 @@ Partial Public Class FrmGlobalSettings
 		' not added or deleted.
 		MyBase.New(New ControlUtilities.Generic.UniqueActionSet("SwitchGlobalSetting.LIST", Nothing, Nothing, "SwitchGlobalSetting.UPDATE", Nothing, Nothing), True, True)
 
-		ActionSet.CustomCaption = "Global Variables"
+		m_actionSet.CustomCaption = "Global Variables"
 
 		InitializeComponent()
 		AddHandler Me.GridControl1.UltraGrid.InitializeLayout, AddressOf InitializeGridLayout
@@ -84,9 +84,9 @@ Partial Public Class FrmGlobalSettings
 	Private Sub m_UltraGrid_BeforeCellActivate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) Handles m_UltraGrid.BeforeCellActivate
 
 		Select Case e.Cell.Column.Key
-			Case View.SwitchGlobalSettingsDetailed.Fields.InitialValue.ToString
+			Case Schema.View.SwitchGlobalSettingsDetailed.Fields.InitialValue.ToString
 
-				Dim settingDataType As Object = e.Cell.Row.Cells(View.SwitchGlobalSettingsDetailed.Fields.DataType.ToString).Value
+				Dim settingDataType As Object = e.Cell.Row.Cells(Schema.View.SwitchGlobalSettingsDetailed.Fields.DataType.ToString).Value
 
 				If settingDataType Is System.DBNull.Value Then
 					GoTo Exit_Public_m_UltraGrid_BeforeCellActivate

@@ -72,7 +72,7 @@ Public Class FrmImportedRejectedCallChargesMenu
             Else
                 Dim schema As New Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary
                 Dim billingPeriodGuid As String = schema.Fn(Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary.Fields.BillingPeriodGUID)
-                Dim accountGuid As String = schema.Fn(Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary.Fields.AccountGUID)
+                Dim accountGuid As String = schema.Fn(Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary.Fields.BillingAccountGUID)
 
                 eParams.DirectoryNumber = telNumber
                 eParams.BillingPeriodGUID = Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(billingPeriodGuid).Value)
@@ -110,7 +110,7 @@ Public Class FrmImportedRejectedCallChargesMenu
                 Return schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.DirectoryNumber)
             Else
                 Dim schema As New Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary
-                Return schema.Fn(Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary.Fields.DirectoryNumber)
+                Return schema.Fn(Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary.Fields.Directory_Number)
             End If
         End If
     End Function

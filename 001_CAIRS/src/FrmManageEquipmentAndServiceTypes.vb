@@ -77,7 +77,7 @@ Public Class FrmManageEquipmentAndServiceTypes
     ''' </summary>
     Public Overrides Function ShowForm() As Boolean
         Dim lModelState As New List(Of UniqueModelStateItem)
-        lModelState.Add(New UniqueModelStateItem(EquipmentServiceType.Fields.IsService.ToString, IsServiceType, DbType.Boolean, False))
+        lModelState.Add(New UniqueModelStateItem(EquipmentServiceType.Fields.Is_Service_Type.ToString, IsServiceType, DbType.Boolean, False))
         Return MyBase.ShowForm(lModelState)
     End Function
 
@@ -95,9 +95,9 @@ Public Class FrmManageEquipmentAndServiceTypes
     ''' </summary>
     Private Sub m_treeController_AfterRowAdded(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
 
-        e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.IsService.ToString, IsServiceType)
+        e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Is_Service_Type.ToString, IsServiceType)
         e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Obsolete.ToString, False)
-        e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.ReturnPolicy.ToString, EquipmentServiceMain.ReturnPolicy.None)
+        e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Return_Policy.ToString, EquipmentServiceMain.ReturnPolicy.None)
 
     End Sub
 

@@ -41,12 +41,12 @@ Public Class FrmManageEquipmentAndServiceTypesDetail
     ''' returned.
     ''' </summary>
     Private Function GetValueList(ByVal inventory_policy As EquipmentServiceType.InventoryPolicy) As IValueList
-        Dim lTableName As String = Displays.DropDownTableName(EquipmentServiceType.Fields.ReturnPolicy.ToString)
+        Dim lTableName As String = Displays.DropDownTableName(EquipmentServiceType.Fields.Return_Policy.ToString)
         If m_treeController.PrimaryDataSet.Tables.Contains(lTableName) Then
             Dim lTable As New DataTable
             lTable = m_treeController.PrimaryDataSet.Tables(lTableName).Copy
             'if not manage inventory delete it
-            If inventory_policy = EquipmentServiceType.InventoryPolicy.None Then
+            If inventory_policy = EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
                 lTable.Rows.RemoveAt(1)
             End If
             Return Displays.BuildDropdownFromDataTable(lTable, Nothing, ColumnStyle.Default)
@@ -60,13 +60,13 @@ Public Class FrmManageEquipmentAndServiceTypesDetail
     ''' from it. A null or unreadable value counts as None.
     ''' </summary>
     Private Sub m_grdBillableType_AfterCellCancelUpdate(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grdBillableType.AfterCellCancelUpdate
-        If e.Cell.Column.Key = EquipmentServiceType.Fields.InventoryPolicy.ToString Then
+        If e.Cell.Column.Key = EquipmentServiceType.Fields.Inventory_Policy.ToString Then
             Dim lValue As Byte? = ConvHelper.TryByte(e.Cell.Value)
-            If Not lValue.HasValue OrElse lValue.Value = EquipmentServiceType.InventoryPolicy.None Then
-                e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.None), False)
-                e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.None)
+            If Not lValue.HasValue OrElse lValue.Value = EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
+                e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity), False)
+                e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity)
             Else
-                e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.ManageInventory)
+                e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity)
             End If
         End If
     End Sub
@@ -75,14 +75,14 @@ Public Class FrmManageEquipmentAndServiceTypesDetail
     ''' Mid-edit, the new choice is only in the editor text, not the cell value.
     ''' </summary>
     Private Sub m_grdBillableType_CellChange(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grdBillableType.CellChange
-        If e.Cell.Column.Key = EquipmentServiceType.Fields.InventoryPolicy.ToString Then
+        If e.Cell.Column.Key = EquipmentServiceType.Fields.Inventory_Policy.ToString Then
             Dim lEditor As EmbeddableEditorBase = e.Cell.EditorResolved
             If Not lEditor Is Nothing Then
                 If IsNoneInventoryPolicy(lEditor.CurrentEditText) Then
-                    e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.None), False)
-                    e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.None)
+                    e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).SetValue(CByte(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity), False)
+                    e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity)
                 Else
-                    e.Cell.Row.Cells(EquipmentServiceType.Fields.ReturnPolicy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.ManageInventory)
+                    e.Cell.Row.Cells(EquipmentServiceType.Fields.Return_Policy.ToString).ValueList = GetValueList(EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity)
                 End If
             End If
         End If
@@ -93,7 +93,7 @@ Public Class FrmManageEquipmentAndServiceTypesDetail
     ''' counts as None.
     ''' </summary>
     Private Function IsNoneInventoryPolicy(ByVal policyName As String) As Boolean
-        If policyName = String.Empty OrElse policyName = Replace(EquipmentServiceType.InventoryPolicy.None.ToString, "_", " ") Then
+        If policyName = String.Empty OrElse policyName = Replace(EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity.ToString, "_", " ") Then
             Return True
         Else
             Return False

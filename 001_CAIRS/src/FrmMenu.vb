@@ -462,10 +462,10 @@ Partial Public Class FrmMenu
     Private Sub EndProcess()
         Dim liveCount As Int32
         Dim processName As String
-        Dim sProcess() As Process
-        processName = Diagnostics.Process.GetCurrentProcess.MainModule.ModuleName
+        Dim sProcess() As System.Diagnostics.Process
+        processName = System.Diagnostics.Process.GetCurrentProcess.MainModule.ModuleName
         Dim processNameNoExtension As String = IO.Path.GetFileNameWithoutExtension(processName)
-        sProcess = Diagnostics.Process.GetProcessesByName(processNameNoExtension)
+        sProcess = System.Diagnostics.Process.GetProcessesByName(processNameNoExtension)
 
         liveCount = sProcess.Length
         If liveCount > 0 Then
@@ -817,7 +817,7 @@ Partial Public Class FrmMenu
         Dim ms As New ModelState("Maintenance.GetServiceManagerRecordByName")
         ' The heartbeat period is read from the service manager record with this name.
         ' HeartbeatInitialize only starts the lookup, and the timer starts in the callback.
-        ms.HashTable(Common.Schema.ServiceManagerConfiguration.Fields.Name.ToString()) = "Clean Up Users Not Logged in"
+        ms.HashTable(Common.Schema.ServiceManagerConfiguration.Fields.Service_Action_Name.ToString()) = "Clean Up Users Not Logged in"
         WinController.TransferControlAsync(ms, AddressOf HearbeatInitializeComplete)
 
     End Sub
@@ -947,13 +947,13 @@ Partial Public Class FrmMenu
                 Dim errorStatus As New StringBuilder()
                 Dim thisDs As DataSet = DirectCast(e.HashTable("DataSet"), DataSet)
                 For Each thisRow As DataRow In thisDs.Tables(obj.TableName).Rows
-                    Dim value = thisRow(obj.Fn(Common.Schema.UCEState.Fields.ObjectType))
+                    Dim value = thisRow(obj.Fn(Common.Schema.UCEState.Fields.SwitchGUID))
                     ' The object type value is resolved to a display name through the drop-down
                     ' lookup table in the same DataSet. If no lookup row matches, indexing row 0
                     ' throws, the catch below ends the handler, and no message is shown.
-                    Dim dataRows As DataRow() = thisDs.Tables(Displays.DropDownTableName(obj.Fn(Common.Schema.UCEState.Fields.ObjectType))).Select(String.Format("{0} = '{1}'", Global.Unique.Meta.ValueKey.ValueKEY, value))
-                    Dim itemName As String = Convert.ToString(dataRows(0)(Global.Unique.Meta.ValueKey.DataVALUE))
-                    Dim statusName As Common.Schema.UCEState.UCEStatus = CType(thisRow(obj.Fn(Common.Schema.UCEState.Fields.Status)), Common.Schema.UCEState.UCEStatus)
+                    Dim dataRows As DataRow() = thisDs.Tables(Displays.DropDownTableName(obj.Fn(Common.Schema.UCEState.Fields.SwitchGUID))).Select(String.Format("{0} = '{1}'", Global.Unique.CAIRS.Common.StateItems.ValueKey, value))
+                    Dim itemName As String = Convert.ToString(dataRows(0)(Global.Unique.CAIRS.Common.StateItems.DataVALUE))
+                    Dim statusName As Common.Schema.UCEState.UCEStatus = CType(thisRow(obj.Fn(Common.Schema.UCEState.Fields.Current_Status)), Common.Schema.UCEState.UCEStatus)
                     ' Underscores in the status enum name become spaces, so a member named A_B is
                     ' shown as "A B".
                     errorStatus.AppendFormat("{0} has a state of {1}" & vbCrLf, itemName, statusName.ToString().Replace("_", " "))
@@ -1427,7 +1427,7 @@ Partial Public Class FrmMenu
                     ManageToolbarClick_ShowSendAnalytics()
                 Case StandardFileActions.mnuHelpDevNotes
                     Try
-                        Process.Start(Application.StartupPath & "\Code\Release_Notes.htm")
+                        System.Diagnostics.Process.Start(Application.StartupPath & "\Code\Release_Notes.htm")
                     Catch ex As Exception
                         DisplayMessage.ShowMessage("The release notes could not be opened." + vbNewLine + vbNewLine + "Details:" + vbNewLine + ex.Message)
                     End Try
@@ -1976,7 +1976,7 @@ Partial Public Class FrmMenu
 
     Private Sub PopulateSearchCategory()
         Dim matrix = New Common.GlobalSearch.CairsNetSearchCategoryHelper(Of Object)
-        For Each category In SearchCategoryDefinition.CategoryKeyCollection
+        For Each category As SearchCategoryDefinition.CategoryKey In SearchCategoryDefinition.CategoryKeyCollection
             ' Only categories the user's privileges allow are offered in the combo box.
             If matrix.IsAllowed(category, ApplicationData.Privileges) Then
                 Me.SearchCategoryControl.ValueList.ValueListItems.Add(New Infragistics.Win.ValueListItem(category, SearchCategoryDefinition.CategoryKeyCaption(category)))

@@ -120,7 +120,7 @@ Public Class FrmMissingUnbilledCallRecordAccountsMenu
         Dim Schema As New Common.Schema.View.MissingUnbilledCallRecordAccounts()
         Dim maxCallRecordID As String = Schema.Fn(Fields.MaxCallRecordID)
         Dim siteGUID As String = Schema.Fn(Fields.SiteGUID)
-        Dim yearMonth As String = Schema.Fn(Fields.YearMonth)
+        Dim yearMonth As String = Schema.Fn(Fields.Year_Month)
         ' The value passed on as the extension is read from the MaxCallRecordID column.
         Dim extension As String = row.Cells(maxCallRecordID).Value.ToString()
 

@@ -21,7 +21,7 @@ Public Class FrmOrderMenuList_Generic
 
     ' m_grid is WithEvents, so assigning it here wires any Handles clauses on it. It must follow
     ' the base constructor, which provides dataGrid.
-    Me.m_grid = MyBase.dataGrid
+    Me.m_grid = MyBase.m_UltraGrid
 
     ' The base option must be set before the next two lines, because the private
     ' DisplayOptionForForm property reads it back. m_OrderFormOption drives the security limits

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 ''' <summary>
 ''' Detail form for one organization level. The record is keyed by the numeric ORG_LVL rather than a
 ''' GUID.

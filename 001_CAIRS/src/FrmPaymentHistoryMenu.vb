@@ -40,7 +40,7 @@ Public Class FrmPaymentHistoryMenu
     'This method declares the menu item(s) to be shown or hidden based on the capabilities of the object instance.
     Public Shared Function Settings() As MenuListHelper
         ' The menu items come from the BillingAccountFunding action class.
-        Dim menuSetupHelper As MenuListHelper = New MenuListHelper(New BillingAccountFunding())
+        Dim menuSetupHelper As MenuListHelper = New MenuListHelper(New Unique.CAIRS.Common.Actions.BillingAccountFunding())
 
         Return menuSetupHelper
     End Function
@@ -49,7 +49,7 @@ Public Class FrmPaymentHistoryMenu
     'It is used for specific purposes via reflection. We should make sure this calls is decared at the top of the parent form.
     'This method declares the actions which should have links displayed on the Follow menu 
     Public Shared Function RelatedActions() As IActionSecurityGroup
-        Return New ActionSecurityGroup(CType(New BillingAccountFunding, ActionBase.IActionClass))
+        Return New ActionSecurityGroup(CType(New Unique.CAIRS.Common.Actions.BillingAccountFunding, ActionBase.IActionClass))
     End Function
 
 
@@ -73,8 +73,8 @@ Public Class FrmPaymentHistoryMenu
         banner = treeController.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("BillingAccountFunding.LIST.Summary", Nothing, Nothing, Nothing, Nothing, Nothing), False)
 
         ' Child rows are fetched by the parent row's payment ID and billing account ID.
-        banner.ParentRowSearchColumns.Add(New UniqueModelStateItem(bafl.Fn(BillingAccountFundingList.Fields.Payment_ID)))
-        banner.ParentRowSearchColumns.Add(New UniqueModelStateItem(bafl.Fn(BillingAccountFundingList.Fields.BILLING_ACCOUNT_ID)))
+        banner.ParentRowSearchColumns.Add(New UniqueModelStateItem(bafl.Fn(BillingAccountFundingList.Fields.GUID)))
+        banner.ParentRowSearchColumns.Add(New UniqueModelStateItem(bafl.Fn(BillingAccountFundingList.Fields.BillingAccountGUID)))
         ' A fixed string value is also sent with the child search under this key name.
         banner.ParentRowSearchColumns.Add(New UniqueModelStateItem("LoadOnDemand_DisplayKeyForSave", _
                                                                            "BillingAccountFunding.List.PaymentSummary", DbType.String, False))

@@ -32,7 +32,7 @@ Public Class FrmPreventiveMaintenanceJobMenu
         newList.ActionItems.InsertBegin.ImageIndex = 0
         newList.ActionItems.Delete.ImageIndex = 1
         'Add standard menu items for Preventive Maintenance Job Types
-        Dim scheduleDaysCodeSet As New ControlUtilities.Generic.UniqueActionSet(New PreventiveMaintenanceJobType, Nothing)
+        Dim scheduleDaysCodeSet As New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.PreventiveMaintenanceJobType, Nothing)
         scheduleDaysCodeSet.CustomCaption = "Manage Preventive Maintenance Job Types"
         scheduleDaysCodeSet.ImageForBanner = My.Resources.Images.Schedule_24
         ' The 2 selects the third image added, keyed "CellPhoneType". Keep it in step with the
@@ -54,11 +54,11 @@ Public Class FrmPreventiveMaintenanceJobMenu
     ''' </summary>
     Public Shared Function RelatedActions() As IActionSecurityGroup
         Dim sc As New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New PreventiveMaintenanceJob())
-        sc.AddActionClass(New PreventiveMaintenanceJobType, "Dropdown Management")
-        sc.AddActionClass(New PreventiveMaintenanceJobEmail, "Email")
+        sc.AddActionClass(New Unique.CAIRS.Common.Actions.PreventiveMaintenanceJobType, "Dropdown Management")
+        sc.AddActionClass(New Unique.CAIRS.Common.Actions.PreventiveMaintenanceJobEmail, "Email")
         sc.AddActionClass(New PreventiveMaintenanceJobOrderTemplate, "Order Template")
         sc.AddActionClass(New PreventiveMaintenanceJobProcess, "Process Log")
-        sc.AddActionClass(New PreventiveMaintenanceJobSchedule, "Schedule")
+        sc.AddActionClass(New Unique.CAIRS.Common.Actions.PreventiveMaintenanceJobSchedule, "Schedule")
         sc.AddActionClass(New PreventiveMaintenanceClearNotification, "Notifications")
         Return sc
     End Function

@@ -124,7 +124,7 @@ Public Class FrmRateGroupDetail
 
                 ' Only the parent link is pre-filled, so an inserted rate belongs to the rate
                 ' group being edited.
-                makedRowManager.UpdateFieldIfFound(zoneTimes.Fn(UCE_Rates.Fields.FkRateGroupGuid), m_RateGroupGuid)
+                makedRowManager.UpdateFieldIfFound(zoneTimes.Fn(UCE_Rates.Fields.RateGroupsGUID), m_RateGroupGuid)
 
                 Return makedRowManager
             End Function

@@ -152,11 +152,11 @@ Public Class FrmRepriceCallsRequestList
             ' Status is read from the server at delete time, not from the grid. A Processing
             ' request needs confirmation. A Queued request, or a confirmed Processing one, is
             ' deleted, and any other status is refused.
-            Dim requestStatus As SwitchRequest.ProcessStatus = GetRequestStatus(requestGUID)
+            Dim requestStatus As Unique.DTO.Table.SwitchRequest.ProcessStatus = GetRequestStatus(requestGUID)
 
             ' warn user trying to delete processed request
             Dim allowCancel As Boolean = False
-            If requestStatus = SwitchRequest.ProcessStatus.Processing Then
+            If requestStatus = Unique.DTO.Table.SwitchRequest.ProcessStatus.InProcess Then
                 Dim displayResult As MsgBoxResult = DisplayMessage.ShowMessage("Reprice request currently in progress. Deleting this request does not stop repricing if request is active." & vbCrLf & _
                                                                                 "Select 'OK' to delete this request. Select 'Cancel' to exit.", MsgBoxStyle.OkCancel, Nothing)
                 If displayResult = MsgBoxResult.Ok Then
@@ -167,7 +167,7 @@ Public Class FrmRepriceCallsRequestList
                 End If
             End If
 
-            If requestStatus = SwitchRequest.ProcessStatus.Queued OrElse allowCancel Then
+            If requestStatus = Unique.DTO.Table.SwitchRequest.ProcessStatus.Queued OrElse allowCancel Then
                 ' OK to cancel request
                 Dim ChangeHours As New Unique.Utilities.ModelState("RepriceCallsRequest.DELETE")
                 ChangeHours.HashTable.Add("GUID", requestGUID)
@@ -194,18 +194,18 @@ Public Class FrmRepriceCallsRequestList
 
     End Sub
 
-    Private Function GetRequestStatus(ByVal requestGUID As Guid) As SwitchRequest.ProcessStatus
+    Private Function GetRequestStatus(ByVal requestGUID As Guid) As Unique.DTO.Table.SwitchRequest.ProcessStatus
 
         Dim ChangeHours As New Unique.Utilities.ModelState("RepriceCallsRequest.LIST.GetRequestStatus")
         ChangeHours.HashTable.Add("GUID", requestGUID)
         WinController.TransferControl(ChangeHours)
 
-        Dim RequestStatus As SwitchRequest.ProcessStatus
+        Dim RequestStatus As Unique.DTO.Table.SwitchRequest.ProcessStatus
 
         ' A missing StatusCode counts as Queued, so such a request is deleted without
         ' confirmation.
         If ChangeHours.HashTable.Item("StatusCode") Is Nothing Then
-            RequestStatus = SwitchRequest.ProcessStatus.Queued
+            RequestStatus = Unique.DTO.Table.SwitchRequest.ProcessStatus.Queued
         Else
             RequestStatus = ChangeHours.HashTable.Item("StatusCode")
         End If

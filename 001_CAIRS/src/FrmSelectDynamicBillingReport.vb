@@ -101,7 +101,7 @@ Public Class FrmSelectDynamicBillingReport
         Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow = grdTemplate.ActiveRow
         If row IsNot Nothing Then
             'get stuff from file grid
-            Me.TemplateGUID = GuidHelper.ObjectToGuid(row.Cells(SchTemplate.FN(Unique.CAIRS.Common.Schema.DynamicBillingCustomReportMain.Fields.FieldKey)).Value)
+            Me.TemplateGUID = GuidHelper.ObjectToGuid(row.Cells(SchTemplate.FN(Unique.CAIRS.Common.Schema.DynamicBillingCustomReportMain.Fields.GUID)).Value)
 
             Return True
         Else

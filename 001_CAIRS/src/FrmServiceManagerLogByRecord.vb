@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 Imports CAIRS.ControlUtilities.Generic
 Imports Infragistics.Win
 Imports Unique.Base.UtilityBase
@@ -20,7 +21,7 @@ Public Class FrmServiceManagerLogByRecord
     Protected Overrides Function LoadList_AfterDataLoaded() As Boolean
         ' The column exists only once data is bound, so the format is set here; "hh" plus "tt"
         ' gives a 12-hour clock with AM/PM.
-        Me.m_Grid.DisplayLayout.Bands(0).Columns(Common.Schema.ServiceManagerLoggingDetail.Fields.DateLogged.ToString).Format = "MM/dd/yyyy hh:mm tt"
+        Me.m_Grid.DisplayLayout.Bands(0).Columns(Common.Schema.ServiceManagerLoggingDetail.Fields.Date_Time.ToString).Format = "MM/dd/yyyy hh:mm tt"
 
         Return MyBase.LoadList_AfterDataLoaded()
     End Function

@@ -171,7 +171,7 @@ Partial Public Class FrmSetManagementNew
     SetUpShowGroup(settings)
     SetUpLaunchGroup(settings)
     SetUpConversionGroup(settings)
-    If confType = SetManagementDerived.ConfigurationType.Speed_Dial_Group Then
+    If confType = SetManagementDerived.ConfigurationType.SpeedDialGroup Then
       SetUpSpdMemberGroup(settings)
     End If
     SetUpRunTimeGroup(settings)
@@ -203,11 +203,11 @@ Partial Public Class FrmSetManagementNew
 
 #Region " Constructors "
   Private Sub New()
-    MyBase.New(Nothing, New Unique.CAIRS.Common.Actions.SetManagement(), GetSettings(SetManagementDerived.ConfigurationType.Standard), Nothing)
+    MyBase.New(Nothing, New Unique.CAIRS.Common.Actions.SetManagement(), GetSettings(SetManagementDerived.ConfigurationType.ConfiguredSet), Nothing)
     InitializeComponent()
   End Sub
 
-  Friend Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal actions As ActionSetBase, ByVal switchGuid As Guid, ByVal switchType As SwitchType, Optional ByVal configurationType As SetManagementDerived.ConfigurationType = SetManagementDerived.ConfigurationType.Standard, Optional ByVal LoadedFromConfiguredBaseSetView As Boolean = False)
+  Friend Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal actions As ActionSetBase, ByVal switchGuid As Guid, ByVal switchType As SwitchType, Optional ByVal configurationType As SetManagementDerived.ConfigurationType = SetManagementDerived.ConfigurationType.ConfiguredSet, Optional ByVal LoadedFromConfiguredBaseSetView As Boolean = False)
     MyBase.New(p_callBack, actions, GetSettings(configurationType), Nothing)
     InitializeComponent()
     m_callBack = p_callBack
@@ -293,11 +293,11 @@ Partial Public Class FrmSetManagementNew
 
     ' Checks for an empty GUID before the typed read, so a button with no number gets a message
     ' instead of a lookup on an empty GUID.
-    If GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)) Then
+    If GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)) Then
       DisplayMessage.ShowMessage(Me, "Could not locate the number assigned to this button", "Could not find", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Asterisk) : Return
     End If
 
-    dirNumberGuid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)
+    dirNumberGuid = confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)
 
     For Each form As Form In Me.MdiChildren
       If TypeOf form Is FrmGenericListDetails Then
@@ -327,8 +327,8 @@ Partial Public Class FrmSetManagementNew
         Dim row As UltraGridRow = frm.GridControl1.UltraGrid.ActiveRow
 
         Dim ModelState As New ModelState("DirectoryLine.UPDATE.SetAsPrimary")
-        ModelState.HashTable("GUID") = row.Cells(DirectoryNumberAppearances.Fields.DirectoryLineGuid.ToString).Value
-        ModelState.HashTable("NumberPlanListingGUID") = row.Cells(DirectoryNumberAppearances.Fields.numberPlanListingGuid.ToString).Value
+        ModelState.HashTable("GUID") = row.Cells(Unique.CAIRS.Common.Schema.View.DirectoryNumberAppearances.Fields.DirectoryLineGuid.ToString).Value
+        ModelState.HashTable("NumberPlanListingGUID") = row.Cells(Unique.CAIRS.Common.Schema.View.DirectoryNumberAppearances.Fields.numberPlanListingGuid.ToString).Value
 
         Dim success As Boolean = False
         Try
@@ -366,12 +366,12 @@ Partial Public Class FrmSetManagementNew
         'Take the first button that has a directory number.
         If ADOMod.IsDataTableWithRows(confSet.Buttons) = False Then Return String.Empty
 
-        Dim schema As New ConfiguredSetButton()
+        Dim schema As New Unique.CAIRS.Common.Schema.View.ConfiguredSetButton()
 
         For Each dr As DataRow In confSet.Buttons.Rows
-          Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(ConvHelper.TryInteger(dr.Item(schema.Fn(ConfiguredSetButton.Fields.ButtonType)), 0), Unique.DTO.Table.SetTypeButton.ButtonType)
-          Dim row As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(ConfiguredSetButton.Fields.ButtonNumber)), 0)
-          Dim channel As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(ConfiguredSetButton.Fields.Channel)), 0)
+          Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonType)), 0), Unique.DTO.Table.SetTypeButton.ButtonType)
+          Dim row As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber)), 0)
+          Dim channel As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Channel)), 0)
           ' Builds a number appearance from the row; the GUIDs are left empty because only the
           ' number, type and channel are read afterwards.
           btnAppearance = New ButtonAppearance(ButtonAppearance.AppearanceType.Number, row, 0, Guid.Empty, Guid.Empty, buttonType, channel)
@@ -396,7 +396,7 @@ Partial Public Class FrmSetManagementNew
 
   Private Function GetExtensionForButtonAppearance(ByVal confSet As ConfiguredSetDevice, ByVal ba As ButtonAppearance) As String
     confSet.GetNumberButton(ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
-    Return confSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.ButtonNumberTranslated, ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
+    Return confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberTranslated, ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
 
   End Function
 
@@ -500,10 +500,10 @@ Partial Public Class FrmSetManagementNew
     Dim buttonChannel As Integer = btnAppearance.ButtonChannel
     confSet.GetNumberButton(buttonNumber, buttonType, buttonChannel)
     Dim listingGuid As Guid = _
-      confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.ButtonNumberListingGUID, buttonNumber, buttonType, buttonChannel)
-    If _listings.ContainsKey(confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.ButtonNumberListingGUID, buttonNumber, buttonType, buttonChannel)) = False Then
+      confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberListingGUID, buttonNumber, buttonType, buttonChannel)
+    If _listings.ContainsKey(confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberListingGUID, buttonNumber, buttonType, buttonChannel)) = False Then
       Dim dirGuid As Guid = _
-        confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)
+        confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)
 
       Dim newForm As New FrmDirectoryLineListings
       newForm.MdiParent = Me
@@ -574,9 +574,9 @@ Partial Public Class FrmSetManagementNew
     Dim stateItems As New List(Of UniqueModelStateItem)
     stateItems.Add(UniqueModelStateItem.CreateForConstant("SwitchGUID", _switchGuid))
     Dim searchGroup As New Search.Group(Search.SearchOperator.[And])
-    searchGroup.AddItemToSearch(New Search.Item(SwitchSyncProject.Fields.SyncType.ToString, " = ", CByte(4), DbType.Byte, "", Search.SimpleSqlFunctionType.None))
-    searchGroup.AddItemToSearch(New Search.Item(SwitchSyncProject.Fields.IsSingleSetSync.ToString, " = ", True, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
-    searchGroup.AddItemToSearch(New Search.Item(SwitchSyncProject.Fields.SwitchGuid.ToString, " = ", _switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchSyncProject.Fields.SyncType.ToString, " = ", CByte(4), DbType.Byte, "", Search.SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchSyncProject.Fields.IsSingleSetSync.ToString, " = ", True, DbType.Boolean, "", Search.SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Search.Item(Unique.CAIRS.Common.Schema.SwitchSyncProject.Fields.SwitchGuid.ToString, " = ", _switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
     stateItems.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", searchGroup))
 
     Dim confSet As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
@@ -801,11 +801,11 @@ Partial Public Class FrmSetManagementNew
 #End Region
 #Region "Conversions"
   Private Sub ConvertToMultilineHuntGroup()
-    ConvertTo(SetManagementDerived.ConfigurationType.Multi_Line_Hunt_Group)
+    ConvertTo(SetManagementDerived.ConfigurationType.MultiLineHuntPrimary)
   End Sub
 
   Private Sub ConvertToMultilineHuntMember()
-    ConvertTo(SetManagementDerived.ConfigurationType.Multi_Line_Hunt_Group_Member)
+    ConvertTo(SetManagementDerived.ConfigurationType.MultiLineHuntMember)
   End Sub
 
   ''' <summary>
@@ -813,7 +813,7 @@ Partial Public Class FrmSetManagementNew
   ''' </summary>
   ''' <remarks></remarks>
   Private Sub ConvertToStandard()
-    ConvertTo(SetManagementDerived.ConfigurationType.Standard)
+    ConvertTo(SetManagementDerived.ConfigurationType.ConfiguredSet)
   End Sub
 
   ''' <summary>
@@ -829,7 +829,7 @@ Partial Public Class FrmSetManagementNew
     End If
     Dim conf As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
     Dim errorMessage As String = frmTransferer.LoadInitialData(Me._switchGuid,
-                                                                  conf.GetDeviceValueTranslated(SetMain.Fields.VersionGuid.ToString))
+                                                                  conf.GetDeviceValueTranslated(Unique.CAIRS.Common.Schema.SetMain.Fields.VersionGuid.ToString))
     If errorMessage = String.Empty Then
       Dim answer As DialogResult = frmTransferer.ShowDialog()
       If answer = Windows.Forms.DialogResult.Cancel Then
@@ -852,7 +852,7 @@ Partial Public Class FrmSetManagementNew
     Dim frmVoIp As FrmTdmToVoipBase
 
     Select Case targetSwitchType
-      Case SwitchType.CiscoPhone
+      Case SwitchType.Unified_Communications_Manager
         frmVoIp = New FrmTdmToCisco(DataSetInModel)
       Case SwitchType.As5300
         frmVoIp = New FrmTdmToAs5300(DataSetInModel)
@@ -872,7 +872,7 @@ Partial Public Class FrmSetManagementNew
     Dim converterBase As TdmToVoipBase = frmTdmToVoip.Transferer
     Dim mainFrm As FrmGenericEditMain
     Select Case targetSwitchType
-      Case SwitchType.CiscoPhone
+      Case SwitchType.Unified_Communications_Manager
         mainFrm = New FrmCiscoPhoneMain(AddressOf FinishedWithVoIpBuild, 0, AddressOf ExecuteDeleteVoIpRecord)
         mainFrm.TdmToVoipDetails = DirectCast(converterBase, TdmToCisco)
       Case SwitchType.As5300
@@ -919,7 +919,7 @@ Partial Public Class FrmSetManagementNew
 
     Dim dvNewPosition As New DataView(sdGroup.SPD.Members.Tables(sdGroup.SPD.SpdMemSchema.TableName))
     ' Example filter: SpdMemGuid='3f2b…-…', which matches exactly the new member.
-    dvNewPosition.RowFilter = String.Concat(SpeedDialGroupMember.Fields.SpdMemGuid.ToString, "='", newPositionGuid.ToString, "'")
+    dvNewPosition.RowFilter = String.Concat(Unique.CAIRS.Common.Schema.SpeedDialGroupMember.Fields.SpdMemGuid.ToString, "='", newPositionGuid.ToString, "'")
 
     Dim frmMemNum As FrmSpeedDialMemberAdd = New FrmSpeedDialMemberAdd(sdGroup.SPD.Members, _
                                                                        dvNewPosition, sdGroup.SPD.GetHighestPosition)
@@ -936,7 +936,7 @@ Partial Public Class FrmSetManagementNew
     If frm.SpdMembers.Selected.Rows.Count > 0 Then
       Dim sdGroup As ISpeedDialGroup = DirectCast(frm.confSet, ISpeedDialGroup)
       ' Only the first selected row is deleted, even when several rows are selected.
-      Dim memberGuid As Guid = DirectCast(frm.SpdMembers.Selected.Rows(0).Cells(sdGroup.SPD.SpdMemSchema.Fn(SpeedDialGroupMember.Fields.SpdMemGuid, False)).Value, Guid)
+      Dim memberGuid As Guid = DirectCast(frm.SpdMembers.Selected.Rows(0).Cells(sdGroup.SPD.SpdMemSchema.Fn(Unique.CAIRS.Common.Schema.SpeedDialGroupMember.Fields.SpdMemGuid, False)).Value, Guid)
 
       sdGroup.SPD.DeleteMember(memberGuid)
 
@@ -1010,7 +1010,7 @@ Partial Public Class FrmSetManagementNew
         DeleteSpeedDialMember()
 
       Case Convert.ToCisco    '"Convert.CiscoSet"
-        ConvertToVoIP(SwitchType.CiscoPhone)
+        ConvertToVoIP(SwitchType.Unified_Communications_Manager)
 
       Case Convert.ToAs5300    '"Convert.AS5300Set"
         ConvertToVoIP(SwitchType.As5300)
@@ -1031,16 +1031,16 @@ Partial Public Class FrmSetManagementNew
 
     Dim confSet As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
     Select Case confSet.SwitchType
-      Case SwitchType.DMS100, SwitchType.Meridian, SwitchType.Definity
+      Case SwitchType.DMS100, SwitchType.CS1000_M1, SwitchType.Avaya
         m_Toolbar.SettingsToolHelper.ShowGroup("Convert")
         Select Case confSet.ConfigurationType
-          Case SetManagementDerived.ConfigurationType.Standard
+          Case SetManagementDerived.ConfigurationType.ConfiguredSet
             Dim conversionTool = DirectCast(m_Toolbar.SettingsToolHelper("Convert").Tools("Convert"), PopupMenuTool)
             conversionTool.Tools("Convert.StandardDevice").SharedProps.Visible = False
             conversionTool.Tools("Convert.MultilineHuntGroup").SharedProps.Visible = True
             conversionTool.Tools("Convert.MultilineHuntGroupMember").SharedProps.Visible = True
 
-          Case SetManagementDerived.ConfigurationType.Speed_Dial_Group
+          Case SetManagementDerived.ConfigurationType.SpeedDialGroup
 
           Case Else
             Dim conversionTool = DirectCast(m_Toolbar.SettingsToolHelper("Convert").Tools("Convert"), PopupMenuTool)
@@ -1133,7 +1133,7 @@ Partial Public Class FrmSetManagementNew
   ''' </summary>
   Private Sub updateSingleSyncButton(ByVal setSwitchType As SwitchType)
     Select Case setSwitchType
-      Case SwitchType.Meridian, SwitchType.CS1000, SwitchType.SL100, SwitchType.Definity
+      Case SwitchType.CS1000_M1, SwitchType.SL100, SwitchType.Avaya
         m_Toolbar.SettingsToolHelper.ShowGroup(SingleSync.ClassName)
         Exit Sub
     End Select

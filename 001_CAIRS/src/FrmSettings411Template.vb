@@ -93,7 +93,7 @@ Partial Public Class FrmSettings411Template
                     ' Only the template name column gets a view, so GUID and every other column
                     ' stay out of the view list.
                     If column.ColumnName <> "GUID".ToString Then
-                        If column.ColumnName = i411.Fn(Unique.CAIRS.Common.Schema.Interface411.Fields._411_Template_Name) Then
+                        If column.ColumnName = i411.Fn(Unique.CAIRS.Common.Schema.Interface411.Fields.Template_Name) Then
                             SetView(column.ColumnName, column.Caption)
                         End If
                     End If

@@ -34,9 +34,9 @@ Public Class FrmSiteLevelMain
             Dim nextLevel As Byte
 
             nextLevel = CByte(m_frmDetails.ValueInModelState(SiteLevel.KeyFields.NextSiteLevel.ToString()))
-            m_frmDetails.WriteField(SiteLevel.Fields.SiteLevel.ToString(), nextLevel)
+            m_frmDetails.CurrentFieldValue(SiteLevel.Fields.SiteLevel.ToString()) = nextLevel
         Else
-            m_frmDetails.WriteField(SiteLevel.Fields.SiteLevel.ToString(), m_frmDetails.QueryFieldValue(SiteLevel.Fields.SiteLevel.ToString()))
+            m_frmDetails.CurrentFieldValue(SiteLevel.Fields.SiteLevel.ToString()) = m_frmDetails.CurrentFieldValue(SiteLevel.Fields.SiteLevel.ToString())
         End If
 
         ' The base defaults run after the level field is written.
@@ -55,7 +55,7 @@ Public Class FrmSiteLevelMain
         End If
 
         ' The delete is keyed only on the level number.
-        modelState.HashTable(keyField) = m_frmDetails.QueryFieldValue(keyField)
+        modelState.HashTable(keyField) = m_frmDetails.CurrentFieldValue(keyField)
 
         ' The form closes and the callback runs only when the transfer succeeds. On failure the
         ' form stays open.

@@ -54,14 +54,14 @@ Public Class FrmSiteMain
         ' loading wins over the stored one.
         If Not LevelNumber.HasValue Then
             ' CByte throws an OverflowException for values above 255.
-            LevelNumber = CByte(m_frmDetails.QueryFieldValue(Schema.Site.Fields.LevelNumber.ToString()))
+            LevelNumber = CByte(m_frmDetails.CurrentFieldValue(Schema.Site.Fields.LevelNumber.ToString()))
         End If
     End Sub
     Protected Overrides Sub ShowForm_SetOtherDefaultFieldValues()
         MyBase.ShowForm_SetOtherDefaultFieldValues()
         ' Writes the held level into the new record. This may be Nothing when no level was set or
         ' loaded.
-        m_frmDetails.WriteField(Schema.Site.Fields.LevelNumber.ToString(), LevelNumber)
+        m_frmDetails.CurrentFieldValue(Schema.Site.Fields.LevelNumber.ToString()) = LevelNumber
     End Sub
 
     Protected Overrides Sub GridOverrideCellEditModeOnDetailsForm(columnName As String, ByRef cellEditMode As Infragistics.Win.UltraWinGrid.Activation)

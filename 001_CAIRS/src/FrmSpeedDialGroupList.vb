@@ -20,7 +20,7 @@ Public Class FrmSpeedDialGroupList
         ' The switch type is narrowed with CByte, so it must lie in 0 to 255 or an
         ' OverflowException is thrown. ReloadConnctionList is passed so the list refreshes
         ' afterwards.
-        SetManagement = New FrmSetManagementNew(AddressOf ReloadConnctionList, New Unique.CAIRS.Common.ActionSetBase(New Unique.CAIRS.Common.Actions.SpeedDialGroupManagement()), m_switchGuid, CType(CByte(m_switchType), Unique.DTO.Table.Switch.SwitchType), Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.SpeedDialGroups, False)
+        SetManagement = New FrmSetManagementNew(AddressOf ReloadConnctionList, New Unique.CAIRS.Common.ActionSetBase(New Unique.CAIRS.Common.Actions.SpeedDialGroupManagement()), m_switchGuid, CType(CByte(m_switchType), Unique.DTO.Table.Switch.SwitchType), Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup, False)
         SetManagement.ShowForm(recordGuid)
 
         Return True

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS
 Imports CAIRS.ControlUtilities.Generic
 Imports System.Windows.Forms
 Imports Unique.Utilities

@@ -16,7 +16,7 @@ Public Class FrmSubscriberManagerDetail
 
         ' Base arguments are the TCOMain schema, then the available-subscriber list, the group's
         ' manager list, and the update action.
-        MyBase.New(New TCOMain(), "Subscribers.LIST.NonTCO", "TCOMain.LIST.Managers", "TCOMain.UPDATE.Managers")
+        MyBase.New(New Unique.CAIRS.Common.Actions.TCOMain(), "Subscribers.LIST.NonTCO", "TCOMain.LIST.Managers", "TCOMain.UPDATE.Managers")
         InitializeComponent()
 
     End Sub

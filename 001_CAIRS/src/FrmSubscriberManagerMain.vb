@@ -320,7 +320,7 @@ Public Class FrmSubscriberManagerMain : Inherits FrmGenericEditMain
     Private Sub ShowOrganization()
 
         If m_frmOrganizationList Is Nothing Then
-            m_frmOrganizationList = New FrmGenericOrgListAssoc(New OrgTCOAssoc)
+            m_frmOrganizationList = New FrmGenericOrgListAssoc(New Unique.CAIRS.Common.Actions.OrgTCOAssoc)
             If Not m_frmOrganizationList.LoadData(GuidFieldValue) Then
                 'safe to assume that a warning was issued that no data was assigned to this TCO.
                 m_frmOrganizationList.Dispose()

@@ -37,7 +37,7 @@ Public Class FrmSwitchHotLineIndex
     ''' </summary>
     Private Sub m_treeController_AfterRowAdded(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
         'lets pre-save the new record with the parent ID 
-        e.rowManagerForNewRow.UpdateFieldIfFound(Schema.SwitchHotLineIndex.Fields.SwitchHotLineGuid.ToString, m_treeController.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Schema.SwitchHotLineIndex.Fields.SwitchGUID.ToString, m_treeController.PrimarySearchGuid)
     End Sub
 
 #End Region

@@ -92,7 +92,7 @@ Public Class FrmSwitchHuntGroupListDetail
 
             ' The parent row's GUID becomes the member's foreign key.
             Dim fkGuid As Object = e.rowManagerForNewRow.ParentRowManager("GUID")
-            e.rowManagerForNewRow.UpdateFieldIfFound(mySchema.Fn(Schema.SwitchHuntGroupMemberHiPath.Fields.ParentHuntGroupGuid), fkGuid)
+            e.rowManagerForNewRow.UpdateFieldIfFound(mySchema.Fn(Schema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupGUID), fkGuid)
         ElseIf e.rowManagerForNewRow.ParentRowManager Is Nothing Then
             Dim mySchema As Schema.SwitchHuntGroupHiPath
             mySchema = GetActionClassGroup.DisplayList.SchemaRef

@@ -32,7 +32,7 @@ Public Class FrmSwitchLineClassCode
     ''' A new row takes the searched switch's GUID, so it is stored under the switch being viewed.
     ''' </summary>
     Private Sub m_treeController_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(SwitchLineClassCode.Fields.Switch_GUID.ToString, m_treeController.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.Switch_GUID.ToString, m_treeController.PrimarySearchGuid)
     End Sub
 
     ''' <summary>
@@ -53,7 +53,7 @@ Public Class FrmSwitchLineClassCode
         If returnVal = False Then Return dontUpdateCaption
         ' The captions use the names this switch type gives to class and restriction codes. They
         ' are set again only when the base save succeeds.
-        TreeController.m_ultraGridControl.Rows.Band.Columns(SwitchLineClassCode.Fields.Class_Code.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfServiceName(m_switchType)
-        TreeController.m_ultraGridControl.Rows.Band.Columns(SwitchLineClassCode.Fields.Class_Restriction_Code.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfRestrictionName(m_switchType)
+        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.Class_Code.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfServiceName(m_switchType)
+        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.Class_Restriction_Code.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfRestrictionName(m_switchType)
     End Function
 End Class

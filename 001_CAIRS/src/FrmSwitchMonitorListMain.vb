@@ -81,7 +81,7 @@ Public Class FrmSwitchMonitorListMain
 
     Private Sub ClearMonitor(ByVal actionKey As String)
         Dim ms As New Unique.Utilities.ModelState(actionKey)
-        CAIRS.ControlUtilities.Controllers.WinController.TransferControl(ms)
+        WinController.TransferControl(ms)
 
         ' This message is shown only if TransferControl returns without throwing.
         DisplayMessage.ShowMessage("Monitor Cleared")

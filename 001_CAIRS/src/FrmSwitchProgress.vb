@@ -57,7 +57,7 @@ Public Class FrmSwitchProgress
 
             Select Case statusCheck
                 ' Complete and IsValidated both end polling with Success True.
-                Case DTO.Table.SwitchRequest.ProcessStatus.Complete
+                Case DTO.Table.SwitchRequest.ProcessStatus.Completed
                     m_success = True
                     tryAgain = False
                     Exit While

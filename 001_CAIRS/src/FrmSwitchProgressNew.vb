@@ -215,7 +215,7 @@ Public Class FrmSwitchProgressNew
                 ' The cancel button stays enabled only while the status is Waiting or
                 ' NotificationRequired. Any other status disables it, and nothing here enables it
                 ' again.
-                If statusCheck <> Unique.DTO.Table.SwitchRequest.ProcessStatus.Waiting AndAlso statusCheck <> Unique.DTO.Table.SwitchRequest.ProcessStatus.NotificationRequired Then
+                If statusCheck <> Unique.DTO.Table.SwitchRequest.ProcessStatus.NotExecuted AndAlso statusCheck <> Unique.DTO.Table.SwitchRequest.ProcessStatus.NotificationRequired Then
                     AddCancelButtonToControls(False)
                 End If
 
@@ -229,7 +229,7 @@ Public Class FrmSwitchProgressNew
 
                         Exit While
 
-                    Case Unique.DTO.Table.SwitchRequest.ProcessStatus.Completed_WithWarnings
+                    Case Unique.DTO.Table.SwitchRequest.ProcessStatus.CompletedWithWarnings
                         m_success = True
                         keepProcessing = False ' stop the "while loop"
                         RaiseEvent RequestCompletedSuccessfully(Me, completedArgs)
@@ -270,7 +270,7 @@ Public Class FrmSwitchProgressNew
 
                     ' Unlike Failed and Cancelled, no message box is shown; only the event is
                     ' raised.
-                    Case Unique.DTO.Table.SwitchRequest.ProcessStatus.Missing ' if Missing, then report failure
+                    Case Unique.DTO.Table.SwitchRequest.ProcessStatus.NotFound ' if Missing, then report failure
 
                         m_success = False 'set bad flag for caller
                         keepProcessing = False 'cancel downloading process
@@ -281,7 +281,7 @@ Public Class FrmSwitchProgressNew
 
                     ' The notification label is updated only while Processing. Other ongoing
                     ' statuses leave the previous text in place.
-                    Case Unique.DTO.Table.SwitchRequest.ProcessStatus.Processing
+                    Case Unique.DTO.Table.SwitchRequest.ProcessStatus.InProcess
                         AddLabelNotificationToControls(CType(statusCheckState.HashTable.Item("Notification_Message"), String))
 
                 End Select

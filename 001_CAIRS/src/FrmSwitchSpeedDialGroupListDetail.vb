@@ -91,7 +91,7 @@ Public Class FrmSwitchSpeedDialGroupListDetail
 
             ' The parent row's GUID becomes the member's foreign key.
             Dim fkGuid As Object = e.rowManagerForNewRow.ParentRowManager("GUID")
-            e.rowManagerForNewRow.UpdateFieldIfFound(mySchema.Fn(Schema.SwitchSpeedDialGroupMember.Fields.ParentFeatureGuid), fkGuid)
+            e.rowManagerForNewRow.UpdateFieldIfFound(mySchema.Fn(Schema.SwitchSpeedDialGroupMember.Fields.SwitchSpeedDialGroupGUID), fkGuid)
         ElseIf e.rowManagerForNewRow.ParentRowManager Is Nothing Then
             Dim mySchema As Schema.SwitchSpeedDialGroup
             mySchema = GetActionClassGroup.DisplayList.SchemaRef

@@ -33,6 +33,6 @@ Public Class FrmSwitchWarmLineIndex
 	''' </summary>
 	Private Sub m_treeController_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
 		'Assign the FK to my parent record.
-		e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchWarmLineIndex.Fields.ThreadID.ToString, m_treeController.PrimarySearchGuid)
+		e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchWarmLineIndex.Fields.SwitchGUID.ToString, m_treeController.PrimarySearchGuid)
 	End Sub
 End Class

@@ -42,8 +42,8 @@ Public Class FrmTCOSeesControlNumsMenu
         Dim imlst As New System.Windows.Forms.ImageList
         imlst.TransparentColor = Color.Transparent
         hlpr.ImageList = imlst
-        hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(View.TollTicketControlNumbersTCO.Fields.Control_Number))
-        hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(View.TollTicketControlNumbersTCO.Fields.TCO_Name))
+        hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.TollTicketControlNumbersTCO.Fields.Control_Number))
+        hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.TollTicketControlNumbersTCO.Fields.TCO_Name))
         ' Matched by ViewGroupRelatedColumn to turn on user-chosen grouping. The other two entries
         ' are field names.
         hlpr.ViewList.Add(mc_CustomView)
@@ -55,8 +55,8 @@ Public Class FrmTCOSeesControlNumsMenu
 
 
     Public Overloads Shared Function RelatedActions() As Utilities.Menu.IActionSecurityGroup
-        Dim group As New ActionSecurityGroup(New Actions.TollTicketControlNumbersTCO)
-        group.AddActionClass(New Actions.TollTicketControlNumbersTCO, "Dropdown Management")
+        Dim group As New ActionSecurityGroup(New Unique.CAIRS.Common.Actions.TollTicketControlNumbersTCO)
+        group.AddActionClass(New Unique.CAIRS.Common.Actions.TollTicketControlNumbersTCO, "Dropdown Management")
         Return group
     End Function
 

@@ -4,7 +4,7 @@ Imports Unique.Lib.Model.Display.TdmToVoip
 Public Class FrmTdmToCisco
     Inherits FrmTdmToVoipBase
     Public Sub New(ByVal tdmDs As DataSet)
-        MyBase.New(SwitchType.Cisco)
+        MyBase.New(SwitchType.Unified_Communications_Manager)
         Me.Transferer = New TdmToVoipConversion.TdmToCisco(tdmDs)
     End Sub
     Friend Overrides Function GetPhoneSetsList(ByVal switchName As String, ByVal number As String) As Object

@@ -8,7 +8,7 @@ Public Class FrmTdmToVoipConversionAssociationsMain
     Inherits FrmGenericEditMain
 
     Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As CAIRS.FrmGenericEditDetails.DeleteRecordDelegate, ByVal singleSetSync As String)
-        MyBase.New(p_callBack, New Unique.CAIRS.Common.Actions.TdmToVoipConversionAssociations, FrmTdmToVoipConversionAssociationsMain.GetSettings(displayOption, Unique.DTO.Table.Switch.SwitchType.Default), deleteFunction)
+        MyBase.New(p_callBack, New Unique.CAIRS.Common.Actions.TdmToVoipConversionAssociations, FrmTdmToVoipConversionAssociationsMain.GetSettings(displayOption, Unique.DTO.Table.Switch.SwitchType.Unknown), deleteFunction)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
@@ -18,7 +18,7 @@ Public Class FrmTdmToVoipConversionAssociationsMain
     ''' The toolbar layout is built before the instance exists, because the constructor passes it to
     ''' MyBase.New.
     ''' </summary>
-    Private Shared Function GetSettings(ByVal displayOption As Long, Optional ByVal switchTypeValue As Unique.DTO.Table.Switch.SwitchType = Unique.DTO.Table.Switch.SwitchType.Default) As ControlUtilities.UltraToolbar.ToolHelper
+    Private Shared Function GetSettings(ByVal displayOption As Long, Optional ByVal switchTypeValue As Unique.DTO.Table.Switch.SwitchType = Unique.DTO.Table.Switch.SwitchType.Unknown) As ControlUtilities.UltraToolbar.ToolHelper
         Dim result As ControlUtilities.UltraToolbar.ToolHelper
         result = New ControlUtilities.UltraToolbar.ToolHelper("Import", displayOption)
         result.FormDisplayOptions = displayOption

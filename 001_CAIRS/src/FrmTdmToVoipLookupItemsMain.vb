@@ -1,4 +1,5 @@
 Option Explicit On
+Imports Unique.CAIRS.Common
 Public Class FrmTdmToVoipLookupItemsMain
     Inherits FrmGenericEditMain
 

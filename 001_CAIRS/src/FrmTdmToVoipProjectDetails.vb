@@ -179,7 +179,7 @@ Public Class FrmTdmToVoipProjectDetails
         With CType(e.Row.ListObject, DataRowView).Row
             ' Only Successful rows are blocked here. Other states, including partially successful
             ' ones, can still be opened.
-            If .Item("Conversion_Status").ToString = Schema.TDMToVoipProjectItems.ConversionProcessingState.Successful.ToString Then Exit Sub
+            If .Item("Conversion_Status").ToString = Schema.TDMToVoipProjectItems.ConversionProcessingState.Converted.ToString Then Exit Sub
             Dim trans As New Unique.CoreBase.DTO.Transfer.TransferFromDataSet(Of View.TdmToVoipProjectItemsAllData.DTOBasic)
             DoConversionSingleItem(trans.TransferFromDataRow(CType(e.Row.ListObject, DataRowView).Row))
         End With
@@ -221,7 +221,7 @@ Public Class FrmTdmToVoipProjectDetails
         ' LinkTransferObjectsForSingleSync.
         m_ToSwitchType = GetToSwitchType()
         Dim newPassword As String = String.Empty
-        If m_ToSwitchType = Unique.DTO.Table.Switch.SwitchType.Cisco_As5300_Vacp Then
+        If m_ToSwitchType = Unique.DTO.Table.Switch.SwitchType.AS5300 Then
             m_NewBuildPasswordRequired = CheckForNewRecordsInSelectedItemsList(conversionList)
             If m_NewBuildPasswordRequired Then
                 If FrmAs5300DefaultPassword.ShowDialog = DialogResult.OK Then
@@ -268,10 +268,10 @@ Public Class FrmTdmToVoipProjectDetails
 
         Dim frm As FrmGenericEditMain
         Select Case m_ToSwitchType
-            Case Unique.DTO.Table.Switch.SwitchType.Cisco_Ios
+            Case Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager
                 frm = New FrmCiscoPhoneMain(AddressOf FinishedWithVoIpBuild, 0, AddressOf ExecuteDeleteVoIpRecord)
                 frm.TdmToVoipDetails = CType(transferObj.Value, TdmToCisco)
-            Case Unique.DTO.Table.Switch.SwitchType.Cisco_As5300_Vacp
+            Case Unique.DTO.Table.Switch.SwitchType.AS5300
                 frm = New FrmAS5300Main(AddressOf FinishedWithVoIpBuild, 0, AddressOf ExecuteDeleteVoIpRecord)
                 frm.TdmToVoipDetails = CType(transferObj.Value, TdmToAs5300)
             Case Else
@@ -468,7 +468,7 @@ Public Class FrmTdmToVoipProjectDetails
             ' Successful is matched by its enum name as written, but PartiallySuccessful has
             ' underscores replaced with spaces, so the status text for that state must use spaces.
             ' Both states count as converted and lock the row.
-            Case Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers.ConversionProcessingState.Successful.ToString, Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers.ConversionProcessingState.PartiallySuccessful.ToString.Replace("_", " ")
+            Case Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers.ConversionProcessingState.Converted.ToString, Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers.ConversionProcessingState.Converted_with_Warnings.ToString.Replace("_", " ")
                 Return True
             Case Else
                 Return False

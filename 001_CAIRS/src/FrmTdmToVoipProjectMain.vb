@@ -78,7 +78,7 @@ Public Class FrmTdmToVoipProjectMain : Inherits FrmGenericEditMain
     WinController.TransferControl(modelState)
   End Sub
 
-  Private Shared Function GetSettings(displayOption As Long, Optional switchType As Unique.DTO.Table.Switch.SwitchType = Unique.DTO.Table.Switch.SwitchType.AllSwitches) As CAIRS.ControlUtilities.UltraToolbar.ToolHelper
+  Private Shared Function GetSettings(displayOption As Long, Optional switchType As Unique.DTO.Table.Switch.SwitchType = Unique.DTO.Table.Switch.SwitchType.Unknown) As CAIRS.ControlUtilities.UltraToolbar.ToolHelper
 
     ' The group keys "Show", "Import" and "ConversionActions" each close the group begun just
     ' before them.

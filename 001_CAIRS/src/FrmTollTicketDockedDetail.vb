@@ -385,7 +385,7 @@ Public Class FrmTollTicketDockedDetail
         Dim dtmConnectTime As DateTime = DateAndTime.Now
 
         Select Case TollTicketMain.TicketType
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+            Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                 ' An existing connect time is kept, so repeated calls never move the first connect
                 ' time forward.
                 If Not ConferenceDetail.ConnectionToRequestorMadeTimeStamp.HasValue Then
@@ -395,7 +395,7 @@ Public Class FrmTollTicketDockedDetail
                     ConferenceDetail.UTCConnectionToRequestorMadeTimeStamp = dtmConnectTime.ToUniversalTime
                     amcConferenceDetail.HasChanges = True
                 End If
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+            Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                 If Not SingleDetail.ConnectionMadeTimeStamp.HasValue Then
                     SingleDetail.ConnectionMadeTimeStamp = dtmConnectTime
                     SingleDetail.UTCConnectionMadeTimeStamp = dtmConnectTime.ToUniversalTime
@@ -419,9 +419,9 @@ Public Class FrmTollTicketDockedDetail
             Dim blnCallConnected As Boolean = False
 
             Select Case TollTicketMain.TicketType
-                Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+                Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                     blnCallConnected = SingleDetail.ConnectionMadeTimeStamp.HasValue
-                Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+                Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                     blnCallConnected = ConferenceDetail.ConnectionToRequestorMadeTimeStamp.HasValue
                 Case Else
                     DisplayMessage.Show("Invalid ticket type.  Unable to complete call.", "Invalid Ticket Type")
@@ -510,7 +510,7 @@ Public Class FrmTollTicketDockedDetail
             End If
 
 
-            If TollTicketMain.TicketType = Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference Then
+            If TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.ConferenceCall Then
                 If m_treeConferenceAvailable(True) Then
                     Exit Sub
                 End If
@@ -563,9 +563,9 @@ Public Class FrmTollTicketDockedDetail
     ''' </summary>
     Private Sub SetRequiredFieldsToVoid()
         Select Case TollTicketMain.TicketType
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+            Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                 SetMissingRequiredFieldsInAMCToVOID(amcConferenceDetail)
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+            Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                 SetMissingRequiredFieldsInAMCToVOID(amcSingleDetail)
             Case Else
                 ' If the Toll Ticket Type is NOT set then there is NO AMC to set the Void
@@ -661,10 +661,10 @@ Public Class FrmTollTicketDockedDetail
         ' uninitialized.
         Select Case TollTicketMain.TicketType
 
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+            Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                 LoadSingleDetail()
 
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+            Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                 LoadConferenceDetail()
 
 
@@ -875,11 +875,11 @@ Public Class FrmTollTicketDockedDetail
             End If
 
             Select Case TollTicketMain.TicketType
-                Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+                Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                     If amcSingleDetail.HasChanges Then
                         Return True
                     End If
-                Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+                Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                     If amcConferenceDetail.HasChanges Then
                         Return True
                     End If
@@ -919,7 +919,7 @@ Public Class FrmTollTicketDockedDetail
     Protected Overrides Function SaveDetails_ValidateCustomData() As Boolean
         'This function will validate the data of the controls on the form before saving.
         Select Case TollTicketMain.TicketType
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+            Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                 If Not amcSingleDetail.ValidateAMCData(True, "Some required fields have not been filled out.  Please fill out all required fields before proceeding.") Then
                     Return False
                 End If
@@ -928,7 +928,7 @@ Public Class FrmTollTicketDockedDetail
                     Return False
                 End If
 
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+            Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                 If Not amcConferenceDetail.ValidateAMCData(True, "Some required fields have not been filled out.  Please fill out all required fields before proceeding.") Then
                     Return False
                 End If
@@ -1028,9 +1028,9 @@ Public Class FrmTollTicketDockedDetail
 
     Private Function SaveTypeSpecificData() As Boolean
         Select Case TollTicketMain.TicketType
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+            Case Unique.DTO.Table.TollTicketMain.Type.SingleCall
                 Return SaveSingleCall()
-            Case Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+            Case Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
                 Return SaveConferenceCall()
             Case Else
                 ' This throws instead of returning False, because validation is expected to have
@@ -1129,18 +1129,18 @@ Public Class FrmTollTicketDockedDetail
     End Sub
 
     Public Sub SetAsConferenceType()
-        TollTicketMain.TicketType = Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference
+        TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.ConferenceCall
         OnTollTicketTypeSet()
     End Sub
 
     Public Sub SetAsSingleType()
-        TollTicketMain.TicketType = Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single
+        TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.SingleCall
         OnTollTicketTypeSet()
     End Sub
 
 #Region " Form Layout Based on Ticket Type "
     Private Sub UpdateFormLayoutByTollTicketType()
-        Dim enumTicketType As Unique.CAIRS.Common.Schema.TollTicketMain.Type
+        Dim enumTicketType As Unique.DTO.Table.TollTicketMain.Type
 
         enumTicketType = TollTicketMain.TicketType
 
@@ -1150,14 +1150,14 @@ Public Class FrmTollTicketDockedDetail
         FormLayoutConfigKey = "TollTicketType-" & CType(enumTicketType, Byte).ToString
 
         'Toggle Instructions
-        FormLayoutSetDockPaneVisibility(UltraDockManager1, grpInstructions, Unique.CAIRS.Common.Schema.TollTicketMain.Type.None = enumTicketType)
+        FormLayoutSetDockPaneVisibility(UltraDockManager1, grpInstructions, Unique.DTO.Table.TollTicketMain.Type.Initial = enumTicketType)
         'Toggle Conference Detail Grouup
-        FormLayoutSetDockPaneVisibility(UltraDockManager1, grpAssignedParticipants, Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference = enumTicketType)
-        FormLayoutSetDockPaneVisibility(UltraDockManager1, grpAvailableParticipants, Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference = enumTicketType)
-        FormLayoutSetDockPaneVisibility(UltraDockManager1, amcConferenceDetail, Unique.CAIRS.Common.Schema.TollTicketMain.Type.Conference = enumTicketType)
+        FormLayoutSetDockPaneVisibility(UltraDockManager1, grpAssignedParticipants, Unique.DTO.Table.TollTicketMain.Type.ConferenceCall = enumTicketType)
+        FormLayoutSetDockPaneVisibility(UltraDockManager1, grpAvailableParticipants, Unique.DTO.Table.TollTicketMain.Type.ConferenceCall = enumTicketType)
+        FormLayoutSetDockPaneVisibility(UltraDockManager1, amcConferenceDetail, Unique.DTO.Table.TollTicketMain.Type.ConferenceCall = enumTicketType)
 
         'Toggle Single Detail Group
-        FormLayoutSetDockPaneVisibility(UltraDockManager1, amcSingleDetail, Unique.CAIRS.Common.Schema.TollTicketMain.Type.Single = enumTicketType)
+        FormLayoutSetDockPaneVisibility(UltraDockManager1, amcSingleDetail, Unique.DTO.Table.TollTicketMain.Type.SingleCall = enumTicketType)
 
         ' The dock manager is cleared before the key changes and set again only after every pane
         ' has been toggled.

@@ -212,7 +212,7 @@ Partial Public Class FrmTollTicketDockedMain
 
         ' True only while the type is still None; a saved Type.Single ticket gives False here and
         ' so gets the call action buttons.
-        Dim isSingleTicket As Boolean = (m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.None)
+        Dim isSingleTicket As Boolean = (m_frmTollTicketDetail.TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.Initial)
 
         Dim tcStatus As DTO.Table.TollTicketMain.Status = m_frmTollTicketDetail.TollTicketMain.TicketStatus
         Dim isActiveTicket As Boolean = (tcStatus = DTO.Table.TollTicketMain.Status.Active)
@@ -258,9 +258,9 @@ Partial Public Class FrmTollTicketDockedMain
     Private Sub SetProtectionOnDetailForm(ByVal ticketStatus As DTO.Table.TollTicketMain.Status)
         If ticketStatus <> DTO.Table.TollTicketMain.Status.Active Then
             m_frmTollTicketDetail.txtComments.ReadOnly = True
-            If m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.Single Then
+            If m_frmTollTicketDetail.TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.SingleCall Then
                 m_frmTollTicketDetail.amcSingleDetail.MakeReadOnly(Activation.ActivateOnly)
-            ElseIf m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.Conference Then
+            ElseIf m_frmTollTicketDetail.TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.ConferenceCall Then
                 m_frmTollTicketDetail.amcConferenceDetail.MakeReadOnly(Activation.ActivateOnly)
                 ' Disabling both participant grids blocks adding or removing conference
                 ' participants on a closed ticket.
@@ -277,9 +277,9 @@ Partial Public Class FrmTollTicketDockedMain
     Private Sub RemoveProtectionOnDetailForm(ByVal ticketStatus As DTO.Table.TollTicketMain.Status)
         If ticketStatus = DTO.Table.TollTicketMain.Status.Active Then
             m_frmTollTicketDetail.txtComments.ReadOnly = False
-            If m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.Single Then
+            If m_frmTollTicketDetail.TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.SingleCall Then
                 m_frmTollTicketDetail.amcSingleDetail.MakeReadOnly(RemoveProtection)
-            ElseIf m_frmTollTicketDetail.TollTicketMain.TicketType = CairsTollTickets.Type.Conference Then
+            ElseIf m_frmTollTicketDetail.TollTicketMain.TicketType = Unique.DTO.Table.TollTicketMain.Type.ConferenceCall Then
                 m_frmTollTicketDetail.amcConferenceDetail.MakeReadOnly(RemoveProtection)
                 m_frmTollTicketDetail.grdAssignedParticipants.Enabled = True
                 m_frmTollTicketDetail.grdAvailableParticipants.Enabled = True

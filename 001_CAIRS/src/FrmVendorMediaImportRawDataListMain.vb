@@ -15,7 +15,7 @@ Public Class FrmVendorMediaImportRawDataListMain
         MyBase.New(p_callBack, _
             GetSettings, _
             New ControlUtilities.Generic.UniqueActionSet( _
-                New VendorMediaImportProjectFileRawDataRow, _
+                New Unique.CAIRS.Common.Actions.VendorMediaImportProjectFileRawDataRow, _
                 "File Raw Data"))
         InitializeComponent()
 
@@ -70,7 +70,7 @@ Public Class FrmVendorMediaImportRawDataListMain
     ''' </summary>
     Private Sub RetryFailedImports(showMsgBox As Boolean)
         'Get Count of Failed Row in the File
-        Dim modelCountFailedRow As New Utilities.ModelState("VendorMediaImportProjectFile.LIST.CountFailedRowInTheFile")
+        Dim modelCountFailedRow As New Unique.Utilities.ModelState("VendorMediaImportProjectFile.LIST.CountFailedRowInTheFile")
         modelCountFailedRow.HashTable.Item("ProjectGUID") = Me.SearchGuid
         WinController.TransferControl(modelCountFailedRow)
 
@@ -107,7 +107,7 @@ Public Class FrmVendorMediaImportRawDataListMain
 
     Private Sub ChangeStatusFileToRetryInFile(ByVal p_FileGUID As Guid)
         'Update Model
-        Dim modelChange As New Utilities.ModelState("VendorMediaImportProjectFile.UPDATE.RetryFailedRowInFile")
+        Dim modelChange As New Unique.Utilities.ModelState("VendorMediaImportProjectFile.UPDATE.RetryFailedRowInFile")
         ' The file GUID is sent under the ProjectGUID key, the same key the failed-row count uses.
         modelChange.HashTable.Item("ProjectGUID") = p_FileGUID
         WinController.TransferControl(modelChange)
@@ -133,7 +133,7 @@ Public Class FrmVendorMediaImportRawDataListMain
 
     Private Sub RunCESForVendorMediaImport()
         'Update Model
-        Dim modelInsert As New Utilities.ModelState("VendorMediaImportProjectFile.INSERT.RunCESForVendorMediaImport")
+        Dim modelInsert As New Unique.Utilities.ModelState("VendorMediaImportProjectFile.INSERT.RunCESForVendorMediaImport")
         ' No file key is put in the model, so the run is not limited to this file.
         WinController.TransferControl(modelInsert)
     End Sub

@@ -13,7 +13,7 @@ Partial Public Class FrmVoIPSwitchSyncHistoryDetail
 
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
         ' The full status message goes in the read-only side panel.
-        Me.txtDescription.Text = ObjectToString(Me.amcMain.CurrentFieldValue("Status_Message"))
+        Me.txtDescription.Text = Unique.Utilities.StringManip.ObjectToString(Me.amcMain.CurrentFieldValue("Status_Message"))
         Return MyBase.LoadDetails_AfterLoad(detailRecordGuid)
     End Function
 

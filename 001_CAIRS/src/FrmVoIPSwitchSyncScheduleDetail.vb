@@ -234,7 +234,7 @@ Public Class FrmVoIPSwitchSyncScheduleDetail
     Private Sub m_treeSchedule_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeSchedule.AfterRowAdded
         ' Each added row gets this record's GUID, so the saved detail rows link back to the
         ' schedule main record.
-        e.rowManagerForNewRow.UpdateFieldIfFound(Fields.SwitchSyncScheduleID.ToString, GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Fields.SwitchSyncScheduleMainGUID.ToString, GuidFieldValue)
     End Sub
 
 #Region " Change Tracking "

@@ -81,7 +81,7 @@ Public Class FrmWorkOrderActivityLog
         Dim workOrderAct As New WorkOrderActivity
         ' "g" shows the short date plus short time, with no seconds, in the current culture. The
         ' column is found by the field name from WorkOrderActivity.
-        e.Layout.Bands(0).Columns(workOrderAct.Fn(WorkOrderActivity.Fields.ActionDateTime)).Format = "g"
+        e.Layout.Bands(0).Columns(workOrderAct.Fn(WorkOrderActivity.Fields.Activity_Date)).Format = "g"
 
     End Sub
     Public Class TabActivityManager

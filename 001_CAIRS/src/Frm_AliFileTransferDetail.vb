@@ -36,7 +36,7 @@ Public Class Frm_AliFileTransferDetail
         'Call the base function and return the value back
         m_Interface911GUID = detailRecordGuid
         If Me.IsNewRecord Then
-            Me.Value(AliFileTransfer.Fields.Interface_911_GUID_Fk.ToString, True, False) = detailRecordGuid
+            Me.Value(AliFileTransfer.Fields.Interface911GUID.ToString, True, False) = detailRecordGuid
         End If
         ' The list is keyed by this record's own guid, not by detailRecordGuid, which a new record
         ' stores as its Interface_911 foreign key.
@@ -75,7 +75,7 @@ Public Class Frm_AliFileTransferDetail
         Try
             Dim selectedRow As ControlUtilities.GridTreeController.UniqueRowManager = m_treeController.ActiveRowManager
 
-            Dim val As Object = selectedRow(AliFileTransferLog.Fields.Log_Details_Tx.ToString)
+            Dim val As Object = selectedRow(AliFileTransferLog.Fields.Messages.ToString)
 
             logDetailsTxtBox.Text = StringManip.ObjectToString(val)
         Catch ex As Exception

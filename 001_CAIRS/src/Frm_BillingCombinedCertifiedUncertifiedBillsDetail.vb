@@ -181,7 +181,7 @@ Public Class Frm_BillingCombinedCertifiedUncertifiedBillsDetail
 
         Dim tblCertifiedBills As New BillingCertifiedBillsList
 
-        Dim oGroupParent As New Search.Group(Search.SearchOperator.And_Operator)
+        Dim oGroupParent As New Search.Group(Search.SearchOperator.AND)
         With oGroupParent
             'Set search parameters
             .AddItemToSearch(New Search.Item(fnFiscal_Year, "=", GetAMCValue(BillingCertifiedPeriodList.Fields.CyclePeriod), DbType.String, "", Search.SimpleSqlFunctionType.None))

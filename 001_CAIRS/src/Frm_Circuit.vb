@@ -126,7 +126,7 @@ Public Class Frm_Circuit
     Dim oCircuitAlternateNameList As New Unique.CAIRS.Common.Schema.View.CircuitAlternateNameList
     ' The key is the field name from Fn, not the caption. DoViewGrouping has to compute the same
     ' value to match it.
-    theName = oCircuitAlternateNameList.Fn((CircuitAlternateNameList.Fields.AlternateName))
+    theName = oCircuitAlternateNameList.Fn((CircuitAlternateNameList.Fields.Alternate_Name))
     caption = "Alternate Names"
     SetView(theName, caption)
 
@@ -142,7 +142,7 @@ Public Class Frm_Circuit
 
     Select Case columnName
       ' The case value is computed on every call and must equal the key registered in SetViews.
-      Case (New Unique.CAIRS.Common.Schema.View.CircuitAlternateNameList).Fn((Unique.CAIRS.Common.Schema.View.CircuitAlternateNameList.Fields.AlternateName))
+      Case (New Unique.CAIRS.Common.Schema.View.CircuitAlternateNameList).Fn((Unique.CAIRS.Common.Schema.View.CircuitAlternateNameList.Fields.Alternate_Name))
         InitForm("CircuitAlternateName.LIST")
       Case mc_ViewDetailList
         InitForm("Circuit.LIST.Detail")

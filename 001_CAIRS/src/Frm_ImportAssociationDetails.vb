@@ -65,7 +65,7 @@ Public Class Frm_ImportAssociationDetails
     ''' <summary>
     ''' The parent record is ignored.
     ''' </summary>
-    Public Overrides Function LoadDetails(ByVal detailRecordGuid As System.Guid, ByVal parentRecord As System.Guid) As Boolean Implements IStandardDataForm.LoadDetails
+    Public Overrides Function LoadDetails(ByVal detailRecordGuid As System.Guid, ByVal parentRecord As System.Guid) As Boolean
         Return Me.LoadDetails(detailRecordGuid)
     End Function
 
@@ -361,11 +361,11 @@ Public Class Frm_ImportAssociationDetails
                         ' raise ArgumentException and are skipped.
                         If CType(Me.m_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) IsNot Nothing AndAlso CType(Me.m_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString).DataType Is GetType(Guid) Then
                             Try
-                                drDefaultValue(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = New Guid(r(Schema.ImportFieldAssoc.Fields.DEFAULT_VALUE.ToString).ToString)
+                                drDefaultValue(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = New Guid(r(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString).ToString)
                             Catch ex As FormatException
                             End Try
                         Else
-                            drDefaultValue(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = r(Schema.ImportFieldAssoc.Fields.DEFAULT_VALUE.ToString)
+                            drDefaultValue(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = r(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString)
                         End If
                     Catch ex As ArgumentException
                     End Try
@@ -535,7 +535,7 @@ Public Class Frm_ImportAssociationDetails
         dt.Columns.Add(Schema.ImportFieldAssoc.Fields.GUID_IMPORT_PROJECT.ToString, GetType(Guid))
         dt.Columns.Add(Schema.ImportFieldAssoc.Fields.FLD_NAME_REPLACE.ToString, GetType(String))
         dt.Columns.Add(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString, GetType(String))
-        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.DEFAULT_VALUE.ToString, GetType(String))
+        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString, GetType(String))
 
         Dim external_src_data_table As DataTable = CType(Me.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0)
         Dim projectGuid As Guid = CType(CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.GUID.ToString), Guid)
@@ -551,7 +551,7 @@ Public Class Frm_ImportAssociationDetails
             dr(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString) = dc.ColumnName
             ' The default-values table is built from the same Tables(0) as the association table,
             ' so each association column has a same-named default column.
-            dr(Schema.ImportFieldAssoc.Fields.DEFAULT_VALUE.ToString) = CType(Me.amcDefaultValues.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0).Item(dc.ColumnName)
+            dr(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString) = CType(Me.amcDefaultValues.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0).Item(dc.ColumnName)
             dt.Rows.Add(dr)
         Next
 

@@ -500,10 +500,10 @@ Partial Public Class Frm_ImportConversion
         Dim woComponent As New ImportExternalDataViews.WorkOrderComponent
         Dim drAssoc As DataRow = m_dtAssoc.Rows(0)
 
-        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderKey))
+        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID))
         drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.AssetGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.AssetKey))
         drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.ComponentGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.ComponentKey))
-        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderKey))
+        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID))
     End Sub
 
     Private Function BuildConversion() As Boolean

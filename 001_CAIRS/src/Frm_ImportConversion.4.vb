@@ -213,7 +213,7 @@ Partial Public Class Frm_ImportConversion
         Dim strToImport As String = ""
         Dim sourceValRowCount As DataRowCollection
         'Set Action type
-        Dim strActionType As String = CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState(HashTableKeys.DataSet).Tables(0).Rows(0).Item(CType(Schema.ImportProject.Fields.ActionKey, Schema.ImportProject.Fields).ToString()).ToString()
+        Dim strActionType As String = CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState(HashTableKeys.DataSet).Tables(0).Rows(0).Item(CType(Schema.ImportProject.Fields.Action, Schema.ImportProject.Fields).ToString()).ToString()
         Dim m As New Unique.Utilities.ModelState("ImportDependencyQuery.SELECT.Count")
         m.HashTable("ImportExternalData.ActionType") = strActionType
         WinController.TransferControl(m)

@@ -76,11 +76,11 @@ Public Partial Class Frm_ImportDetails : Inherits FrmGenericEditDetails
         Dim cImportProject As New ImportProject 'to reference the field name constants
 
         Select Case e.Cell.Column.Key
-            Case cImportProject.Fn(ImportProject.Fields.ActionKey)
+            Case cImportProject.Fn(ImportProject.Fields.Action)
                 RaiseEvent ActionKeyChanged(Me, New ActionKeyEventArgs() With {.Action = ObjectToCStr(e.Cell.Value)})
             Case cImportProject.Fn(ImportProject.Fields.Query)
                 AdjustQueryCaptionHeight()
-            Case cImportProject.Fn(ImportProject.Fields.ConnectionString)
+            Case cImportProject.Fn(ImportProject.Fields.ConnString)
                 AddNewConnStringToDropDown(e)
         End Select
     End Sub
@@ -149,8 +149,8 @@ Public Partial Class Frm_ImportDetails : Inherits FrmGenericEditDetails
             If ds IsNot Nothing Then
                 ' Needs the loaded dataset; without it nothing is locked. The value is written to
                 ' the first row of the first table.
-                MyBase.amcDetails.TheGrid.DisplayLayout.Bands(0).Columns(importProject.Fn(ImportProject.Fields.ActionKey)).CellActivation = Activation.NoEdit
-                ds.Tables(0).Rows(0).Item(importProject.Fn(ImportProject.Fields.ActionKey)) = m_RestrictedActionClassName
+                MyBase.amcDetails.TheGrid.DisplayLayout.Bands(0).Columns(importProject.Fn(ImportProject.Fields.Action)).CellActivation = Activation.NoEdit
+                ds.Tables(0).Rows(0).Item(importProject.Fn(ImportProject.Fields.Action)) = m_RestrictedActionClassName
             End If
         End If
 
@@ -162,11 +162,11 @@ Public Partial Class Frm_ImportDetails : Inherits FrmGenericEditDetails
     Public Property ConnectionString() As String
         Get
             Dim ip As New ImportProject
-            Return Convert.ToString(ultraGrid.Rows(0).Cells(ip.Fn(ImportProject.Fields.ConnectionString)).Value)
+            Return Convert.ToString(ultraGrid.Rows(0).Cells(ip.Fn(ImportProject.Fields.ConnString)).Value)
         End Get
         Set(value As String)
             Dim ip As New ImportProject
-            ultraGrid.Rows(0).Cells(ip.Fn(ImportProject.Fields.ConnectionString)).Value = value
+            ultraGrid.Rows(0).Cells(ip.Fn(ImportProject.Fields.ConnString)).Value = value
             MyBase.amcDetails.HasChanges = True
         End Set
     End Property
@@ -188,7 +188,7 @@ Public Partial Class Frm_ImportDetails : Inherits FrmGenericEditDetails
     Public ReadOnly Property Action As String
         Get
             Dim ip As New ImportProject
-            Return Convert.ToString(ultraGrid.Rows(0).Cells(ip.Fn(ImportProject.Fields.ActionKey)).Value)
+            Return Convert.ToString(ultraGrid.Rows(0).Cells(ip.Fn(ImportProject.Fields.Action)).Value)
         End Get
     End Property
 End Class

@@ -71,7 +71,7 @@ Public Class Frm_ImportPaymentMenu
 
         ' Adds the account payment actions to the general import group, so their security rights
         ' are listed under this menu.
-        group.AddActionClass(New BillingAccountFunding, "Account Payments")
+        group.AddActionClass(New Unique.CAIRS.Common.Actions.BillingAccountFunding, "Account Payments")
         Return group
 
     End Function
@@ -93,7 +93,7 @@ Public Class Frm_ImportPaymentMenu
 
         filter.AddItemToSearch(New Search.Item(ImportProject.Fields.TableName.ToString(),
                                              Search.Operator.Equal,
-                                             BillingAccountFunding.TableName))
+                                             Unique.CAIRS.Common.Schema.BillingAccountFunding.TableName))
 
         ' The filter goes into the model before the base call, so it is already present when the
         ' grid is initialised and loaded.

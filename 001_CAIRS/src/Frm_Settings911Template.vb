@@ -85,7 +85,7 @@ Public Class Frm_Settings911Template
 
         Dim t911template As New Unique.CAIRS.Common.Schema.Interface911
         ' Shows the last change date with a 12-hour clock and AM/PM.
-        grdPickList.UltraGrid.DisplayLayout.Bands(0).Columns(t911template.Fn(Unique.CAIRS.Common.Schema.Interface911.Fields.Last_Change_Date, False)).Format = "MM/dd/yyyy hh:mm tt"
+        grdPickList.UltraGrid.DisplayLayout.Bands(0).Columns(t911template.Fn(Unique.CAIRS.Common.Schema.Interface911.Fields.Last_Date_Time, False)).Format = "MM/dd/yyyy hh:mm tt"
 
         Dim l_table As DataTable
         ' The grid may be bound to a table or to a data set; for a data set, only its first table
@@ -103,7 +103,7 @@ Public Class Frm_Settings911Template
                 For Each C As DataColumn In l_table.Columns
                     ' Only the template name column gets a view.
                     If C.ColumnName <> CStr("GUID") Then
-                        If C.ColumnName = t911template.Fn(Unique.CAIRS.Common.Schema.Interface911.Fields.Name_911_Template, False) Then SetView(C.ColumnName, C.Caption)
+                        If C.ColumnName = t911template.Fn(Unique.CAIRS.Common.Schema.Interface911.Fields.Template_Name, False) Then SetView(C.ColumnName, C.Caption)
                     End If
                 Next
             End If

@@ -81,7 +81,7 @@ Public Class Frm_SettingsDataSyncCenter
         For Each C As DataColumn In l_table.Columns
           If C.ColumnName <> CStr("GUID") Then
             ' Every column but GUID and the switch name gets a view.
-            If C.ColumnName <> switch.Fn(Unique.CAIRS.Common.Schema.Switch.Fields.Name, False) Then SetView(C.ColumnName, C.Caption)
+            If C.ColumnName <> switch.Fn(Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Name, False) Then SetView(C.ColumnName, C.Caption)
           End If
         Next
       End If
@@ -112,7 +112,7 @@ Public Class Frm_SettingsDataSyncCenter
         ' Must be set before CreateNewEditForm, which passes the switch type and name to the edit
         ' form.
         m_switchType = CType(grdPickList.UltraGrid.Selected.Rows(0).Cells("Switch_Type").Value, Unique.DTO.Table.Switch.SwitchType)
-        m_switchName = CStr(grdPickList.UltraGrid.Selected.Rows(0).Cells(Unique.CAIRS.Common.Schema.Switch.Fields.Name.ToString()).Value)
+        m_switchName = CStr(grdPickList.UltraGrid.Selected.Rows(0).Cells(Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Name.ToString()).Value)
 
         Dim editForm As FrmGenericEditMain = CreateNewEditForm()
         editForm.ShowForm(targetGUID)

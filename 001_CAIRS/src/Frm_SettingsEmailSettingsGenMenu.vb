@@ -36,7 +36,7 @@ Public Class Frm_SettingsEmailSettingsGenMenu
         ' Update actions pass -1.
         helper.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem("SystemSettings.SELECT", 0, Nothing)
         helper.ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("SystemSettings.UPDATE", -1, Nothing)
-        helper.ViewList.Add(SystemSettings.Fields.Description.ToString)
+        helper.ViewList.Add(SystemSettings.Fields.System_Setting_Description.ToString)
         Return helper
     End Function
 
@@ -46,7 +46,7 @@ Public Class Frm_SettingsEmailSettingsGenMenu
         Dim m_frmSystemSettingsDetails As New Frm_SettingsSystemSettingsDetailsGenMenu(New FrmGenericEditMain.Callback(AddressOf CallBack), DisplayOptionForForm)
         Dim settingsSchema As New SystemSettings
         Dim userid As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.User_Id)).Value.ToString
-        Dim systemSettingsCode As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.Description)).Value.ToString
+        Dim systemSettingsCode As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.System_Setting_Description)).Value.ToString
 
         m_frmSystemSettingsDetails.ShowForm(userid, systemSettingsCode)
 
@@ -64,7 +64,7 @@ Public Class Frm_SettingsEmailSettingsGenMenu
         Dim items As New List(Of Unique.Utilities.Search.Item)
         ' Restricts the list to settings whose Description equals "EMail", so only email settings
         ' are shown.
-        items.Add(New Unique.Utilities.Search.Item(SystemSettings.Fields.Description.ToString, "=", "EMail", DbType.String, "", SimpleSqlFunctionType.None))
+        items.Add(New Unique.Utilities.Search.Item(SystemSettings.Fields.System_Setting_Description.ToString, "=", "EMail", DbType.String, "", SimpleSqlFunctionType.None))
         Dim group As New Group(SearchOperator.And, items)
         initState.HashTable.Add("SearchController_SearchGroup", group)
         grdPickList.InitControl(initState, False, True, True)

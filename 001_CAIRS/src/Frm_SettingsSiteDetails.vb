@@ -86,13 +86,13 @@ Public Class Frm_SettingsSiteDetails
                 site = New Schema.Site
                 ds = CType(m_modState.HashTable("DataSet"), DataSet)
                 dt = ds.Tables(0)
-                dt.Rows(0)(site.Fn(Schema.Site.Fields.PARENTID)) = m_parentGUID
-                dt.Rows(0)(site.Fn(Schema.Site.Fields.LEVELNUM)) = m_levelNumber
+                dt.Rows(0)(site.Fn(Schema.Site.Fields.ParentGUID)) = m_parentGUID
+                dt.Rows(0)(site.Fn(Schema.Site.Fields.Site_Level)) = m_levelNumber
             End If
 
         Catch ex As Exception
             ' Load errors are shown here rather than thrown, so the form still opens.
-            ShowErrorForm(Me, ex)
+            DisplayMessage.ShowErrorForm(Me, ex)
         End Try
     End Sub
 

@@ -61,7 +61,7 @@ Public Class Frm_SettingsSystemSettingsDetailsGenMenu
     'HRM-609 Password masking
     Private Sub ApplyMaskToFields(ByVal amcDetails As AddModifyDisplayControl)
         Dim Sys_Set As New Unique.CAIRS.Common.Schema.SystemSettings
-        Dim UserPW As String = Sys_Set.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.SettingValue, False)
+        Dim UserPW As String = Sys_Set.Fn(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Value, False)
 
         Dim txtBox As New Infragistics.Win.UltraWinEditors.UltraTextEditor
         txtBox.PasswordChar = "*"c
@@ -77,9 +77,9 @@ Public Class Frm_SettingsSystemSettingsDetailsGenMenu
     Protected Overrides Sub GridOverrideCellEditModeOnDetailsForm(ByVal columnName As String, ByRef cellEditMode As Infragistics.Win.UltraWinGrid.Activation)
 
         Select Case columnName
-            Case Unique.CAIRS.Common.Schema.SystemSettings.Fields.SettingDescription.ToString
+            Case Unique.CAIRS.Common.Schema.SystemSettings.Fields.System_Setting_Description.ToString
                 MyBase.GridOverrideCellEditModeOnDetailsForm(columnName, cellEditMode)
-            Case Unique.CAIRS.Common.Schema.SystemSettings.Fields.SettingValue.ToString
+            Case Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Value.ToString
                 MyBase.GridOverrideCellEditModeOnDetailsForm(columnName, cellEditMode)
             Case Else
                 cellEditMode = Infragistics.Win.UltraWinGrid.Activation.ActivateOnly

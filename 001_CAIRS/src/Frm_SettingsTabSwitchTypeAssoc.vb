@@ -78,7 +78,7 @@ Public Class Frm_SettingsTabSwitchTypeAssoc
     Private Sub SwitchAssocGrid_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles SwitchAssocGrid.DoubleClickRow
 
         Dim switch As New Schema.Switch
-        Dim swTypeId As Integer = CInt(SwitchAssocGrid.UltraGrid.Selected.Rows(0).Cells(switch.Fn(Schema.Switch.Fields.SwitchTypes)).Value)
+        Dim swTypeId As Integer = CInt(SwitchAssocGrid.UltraGrid.Selected.Rows(0).Cells(switch.Fn(Schema.Switch.Fields.Switch_Type)).Value)
 
         Dim sForm As New frm_SwitchScriptAssoc(swTypeId)
         sForm.Show()

@@ -112,7 +112,7 @@ Public Class Frm_SiteLevelMenu
     ''' </summary>
     Protected Overrides ReadOnly Property PrimaryKeyFieldName As String
         Get
-            Return Schema.SiteLevel.Fields.SiteLevel.ToString()
+            Return Schema.SiteLevel.Fields.Level_Number.ToString()
         End Get
     End Property
 

@@ -76,7 +76,7 @@ Public Class Frm_SwitchConnectionDetails
 
             ' The switch ID is always set to the owning switch, for inserts and edits alike.
             ' MakeFieldsReadOnly stops the user from changing it.
-            amcConnection.CurrentFieldValue(Common.Schema.SwitchConnection.Fields.SwitchID.ToString, False, True, False) = m_switchGUID
+            amcConnection.CurrentFieldValue(Common.Schema.SwitchConnection.Fields.SwitchGUID.ToString, False, True, False) = m_switchGUID
             ApplyMaskToFields()
 
         Catch ex As Exception
@@ -101,7 +101,7 @@ Public Class Frm_SwitchConnectionDetails
         Dim switchConSchema As New Common.Schema.SwitchConnection
         For Each col As DataColumn In m_dataset.Tables(0).Columns
 
-            If col.ColumnName = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchID, False) Then
+            If col.ColumnName = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchGUID, False) Then
                 Common.Display.Properties.ColumnReadOnly(col) = True
             End If
 
@@ -147,7 +147,7 @@ Public Class Frm_SwitchConnectionDetails
         'set up the access code column so that it will appear and launch a popupform
         Dim switchConSchema As New Common.Schema.SwitchConnection
 
-        Dim activeColumnName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.AccessCode, False)
+        Dim activeColumnName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.Access_Code, False)
         Dim currCol As DataColumn = p_dataset.Tables(0).Columns(activeColumnName)
         Dim d As New Displays
         d(currCol) = New AccessCodePopupForm(AddressOf SetAccessCode, p_dataset, actionKey, False, activeColumnName, Common.StateItems.EncryptedPassword.EncryptedType.AccessCode)
@@ -163,7 +163,7 @@ Public Class Frm_SwitchConnectionDetails
     Public Sub SetGridDatafilter()
         'Set a data filter for only the password column so that the user doesn't see the *
         Dim switchConSchema As New Common.Schema.SwitchConnection
-        Dim passwordColName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.AccessCode, False)
+        Dim passwordColName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.Access_Code, False)
 
         Dim dataFilter As New SystemByteToPasswordDataFilter
         SetColumnDataFilter(m_theGrid, passwordColName, dataFilter)
@@ -188,7 +188,7 @@ Public Class Frm_SwitchConnectionDetails
     ''' </summary>
     Private Sub SetAccessCode(ByVal accessCode() As Byte)
         Dim switchConSchema As New Common.Schema.SwitchConnection
-        Dim acColName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.AccessCode, False)
+        Dim acColName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.Access_Code, False)
         m_dataset.Tables(0).Rows(0)(acColName) = accessCode
         amcConnection.HasChanges = True
     End Sub
@@ -196,7 +196,7 @@ Public Class Frm_SwitchConnectionDetails
     Private Function GetPopupForm() As CAIRSPopupForm
         Dim d As New Displays
         Dim switchConSchema As New Common.Schema.SwitchConnection
-        Dim activeColumnName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.AccessCode, False)
+        Dim activeColumnName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.Access_Code, False)
         Dim currCol As DataColumn = m_dataset.Tables(0).Columns(activeColumnName)
         GetPopupForm = d(currCol)
     End Function
@@ -231,12 +231,12 @@ Public Class Frm_SwitchConnectionDetails
         Dim retVal As Boolean = False
         Dim switchConSchema As New Common.Schema.SwitchConnection
 
-        Dim keyAsInputted As String = Me.amcConnection.DisplayData.Tables(0).Rows(0)(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchKey, False)).ToString
+        Dim keyAsInputted As String = Me.amcConnection.DisplayData.Tables(0).Rows(0)(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchGUID, False)).ToString
         Dim key As String
         Dim currGuid As String
         For Each row As DataRow In m_allConnectionsDataset.Rows
             If Not (row.RowState = DataRowState.Deleted) Then
-                key = row(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchKey, False)).ToString
+                key = row(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchGUID, False)).ToString
                 currGuid = row(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchConnectionID, False)).ToString
                 If Not thisConGUID.ToString = currGuid Then
                     If keyAsInputted.Equals(key) Then

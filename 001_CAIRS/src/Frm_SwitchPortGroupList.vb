@@ -130,7 +130,7 @@ Public Class Frm_SwitchPortGroupList
         ' Edit applies only to a single selection; a double-click with several rows selected does
         ' nothing.
         If Me.grdPortGroupList.Selected.Rows.Count = 1 Then
-            Dim PortGroupGuid As Guid = New Guid(Me.grdPortGroupList.Selected.Rows(0).Cells(PortGroupObj.Fn(Common.Schema.PortGroup.Fields.PortGroupID, False)).Text)
+            Dim PortGroupGuid As Guid = New Guid(Me.grdPortGroupList.Selected.Rows(0).Cells(PortGroupObj.Fn(Common.Schema.PortGroup.Fields.GUID, False)).Text)
             Dim newFrm As New Frm_SwitchPortGroupListDetail(AddressOf Callback, PortGroupGuid)
             newFrm.Show()
         End If
@@ -189,7 +189,7 @@ Public Class Frm_SwitchPortGroupList
         Dim row As UltraWinGrid.UltraGridRow
         For i As Integer = Me.grdPortGroupList.Selected.Rows.Count - 1 To 0 Step -1
             row = Me.grdPortGroupList.Selected.Rows(i)
-            If HasLENUnderGroup(New Guid(row.Cells(PortGroupObj.Fn(Common.Schema.PortGroup.Fields.PortGroupID, False)).Value.ToString())) Then
+            If HasLENUnderGroup(New Guid(row.Cells(PortGroupObj.Fn(Common.Schema.PortGroup.Fields.GUID, False)).Value.ToString())) Then
                 bIsPortGroupClean = False
             End If
         Next
@@ -214,7 +214,7 @@ Public Class Frm_SwitchPortGroupList
             ' Every port detail is fetched and scanned; a single row with a matching group ID is
             ' enough to report True.
             For Each dr As DataRow In dsPortDetail.Tables(0).Rows
-                Dim value As Guid = CType(dr(PortDetailObj.Fn(Common.Schema.PortDetail.Fields.PortGroupID, False)), Guid)
+                Dim value As Guid = CType(dr(PortDetailObj.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, False)), Guid)
                 If value = portGroupGuid Then bHasLENUnderGroup = True
             Next
         Catch ex As Exception

@@ -29,7 +29,7 @@ Public Class Frm_SwitchSyncImport_NeedData
     ''' including the template itself, are ignored.
     ''' </summary>
     Private Sub ImportSetChanged(ByVal sender As System.Object, ByVal e As System.Data.DataColumnChangeEventArgs)
-        If e.Column.ColumnName = SwitchSyncNSetDeviceList.Fields.Set_Type_Guid.ToString Then
+        If e.Column.ColumnName = SwitchSyncNSetDeviceList.Fields.SetTypeGUID.ToString Then
             UpdateSetTemplateDropDown(sender, e)
         End If
     End Sub
@@ -39,7 +39,7 @@ Public Class Frm_SwitchSyncImport_NeedData
         If e.ProposedValue Is DBNull.Value Then
             Exit Sub
         End If
-        Dim propouposedSetTypeGUID As Guid = CType(e.Row(SwitchSyncNSetDeviceList.Fields.Set_Type_Guid.ToString, DataRowVersion.Proposed), Guid)
+        Dim propouposedSetTypeGUID As Guid = CType(e.Row(SwitchSyncNSetDeviceList.Fields.SetTypeGUID.ToString, DataRowVersion.Proposed), Guid)
         Dim setTypeDescription As String
         ' Only EWSD set devices can refresh the dropdown. Any other sync table shows a message and
         ' leaves the row and dropdown unchanged.
@@ -211,13 +211,13 @@ Public Class Frm_SwitchSyncImport_NeedData
                 End If
                 ' On an existing row these four columns must be non-null, because the casts throw
                 ' on DBNull.
-                siteGuid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Site_Guid)), Guid)
+                siteGuid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)), Guid)
                 buttonNumber = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Button_Number)), Integer)
-                switchGuid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Switch_Guid)), Guid)
+                switchGuid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID)), Guid)
                 cardType = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Card_Type)), Byte)
             Else
-                switchGuid = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Switch_Guid, False)), Guid)
-                Dim setTypeGuid As Guid = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Set_Type_Guid, False)), Guid)
+                switchGuid = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False)), Guid)
+                Dim setTypeGuid As Guid = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.SetTypeGUID, False)), Guid)
                 Dim sw2000SetType As String = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Set_Type, False)), String)
                 ' A null card type is treated as 0 and passed on as the dropdown Category.
                 If sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Card_Type, False)) Is DBNull.Value Then
@@ -269,10 +269,10 @@ Public Class Frm_SwitchSyncImport_NeedData
                 setDeviceDataRow = setDeviceDataTable.NewRow
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Guid)) = Guid.NewGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Set_Device_Guid)) = setDeviceGuid
-                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Site_Guid)) = siteGuid
+                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)) = siteGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SetTemplateGuid)) = settempGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Set_Type)) = sw2000SetType
-                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Switch_Guid)) = switchGuid
+                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID)) = switchGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Port_Name)) = portName
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Directory_Number)) = directoryNumber
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Primary_Dir_Line_Listing)) = primDirListingGuid
@@ -330,7 +330,7 @@ Public Class Frm_SwitchSyncImport_NeedData
                 If buttonNumber < 2 Then
                     'make site and template guid editable if appropriate
                     If siteGuid = Guid.Empty Then
-                        grdExtraCairsData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncNSetDeviceList.Fields.Site_Guid.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
+                        grdExtraCairsData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncNSetDeviceList.Fields.SiteGUID.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
                     End If
                     If settempGuid = Guid.Empty Then
                         grdExtraCairsData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncNSetDeviceList.Fields.SetTemplateGuid.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
@@ -365,14 +365,14 @@ Public Class Frm_SwitchSyncImport_NeedData
                 portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GroupName, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Grouping_Code, False))
             End If
         Else
-            Dim switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Switch_Guid, False)), Guid)
+            Dim switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.SwitchGUID, False)), Guid)
             Dim ms As New ModelState("SwitchSync.SELECT.GETPORTGROUP")
             ms.HashTable("SwitchGUID") = switchGuid
             WinController.TransferControl(ms)
             Dim portgroupGuid As Guid = CType(ms.HashTable("GUID"), Guid)
             portDtlDataRow = portDtlDataTable.NewRow
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GUID, False)) = Guid.NewGuid
-            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortGroupingGUID, False)) = portgroupGuid
+            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortGroupGUID, False)) = portgroupGuid
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CardChanged, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Card_Changed, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.PortPhysSeq, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GroupName, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Grouping_Code, False))
@@ -426,10 +426,10 @@ Public Class Frm_SwitchSyncImport_NeedData
                 Dim manfDataRow As DataRow = manufactorerDataTable.Rows(0)
                 relayRackString = CType(manfDataRow(manufacturerView.Fn(FkmFeatureManufacturer.Fields.Manufacturer)), String)
             End If
-            Dim sw2000switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.Switch_Guid, False)), Guid)
+            Dim sw2000switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID, False)), Guid)
             portDtlDataRow = portDtlDataTable.NewRow
             portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.GUID)) = Guid.NewGuid
-            portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.Switch_Guid)) = sw2000switchGuid
+            portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.SwitchGUID)) = sw2000switchGuid
             portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.FKC)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.FKC, False))
             portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.Port_Number)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.KeyValue_Num, False))
             If relayRackString <> "" Then
@@ -441,7 +441,7 @@ Public Class Frm_SwitchSyncImport_NeedData
             portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.DN_Type)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.DN_Type, False))
             portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.Key_Value)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.Key_Value, False))
             ' Group_Number defaults to 1 and is the only editable cell. Continue rejects 0.
-            portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.Group_Number)) = 1
+            portDtlDataRow(portDtlTable.Fn(SwitchSyncKeyFeatureList.Fields.GroupNumber)) = 1
 
             portDtlDataTable.Rows.Add(portDtlDataRow)
         End If
@@ -450,7 +450,7 @@ Public Class Frm_SwitchSyncImport_NeedData
         Dim portTableIndex As Integer = m_dsSwitchAndCairs.Tables.IndexOf(portDtlTable.ViewName)
         grdExtraCairsData.InitControl(m_dsSwitchAndCairs, True, portTableIndex, True)
         grdExtraCairsData.UltraGrid.DisplayLayout.Bands(0).CardView = True
-        grdExtraCairsData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncKeyFeatureList.Fields.Group_Number.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
+        grdExtraCairsData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncKeyFeatureList.Fields.GroupNumber.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
     End Sub
 
     ''' <summary>
@@ -466,20 +466,20 @@ Public Class Frm_SwitchSyncImport_NeedData
         Dim sw2000PortDataRow As DataRow = sw2000PortDataTable.Rows(0)
         If portDtlDataTable.Rows.Count > 0 Then
             portDtlDataRow = portDtlDataTable.Rows(0)
-            If Not sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.PORTNAME, False)) Is DBNull.Value Then
-                portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.PORTNAME, False))
+            If Not sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False)) Is DBNull.Value Then
+                portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False))
             End If
         Else
-            Dim switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Switch_Guid, False)), Guid)
+            Dim switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.SwitchGUID, False)), Guid)
             Dim ms As New ModelState("SwitchSync.SELECT.GETPORTGROUP")
             ms.HashTable.Add("SwitchGUID", switchGuid)
             WinController.TransferControl(ms)
             Dim portgroupGuid As Guid = CType(ms.HashTable("GUID"), Guid)
             portDtlDataRow = portDtlDataTable.NewRow
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GUID, False)) = Guid.NewGuid
-            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortGroupingGUID, False)) = portgroupGuid
+            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortGroupGUID, False)) = portgroupGuid
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CardChanged, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.CARD_CHANGED, False))
-            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.PORTNAME, False))
+            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GroupName, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.GROUPING_CODE, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitIDStatus, False)) = PortDetail.StartOption.ModifyProvision
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.ApplyGroupStartOption, False)) = False
@@ -560,11 +560,11 @@ Public Class Frm_SwitchSyncImport_NeedData
                     sErr = setTemplateTable.Fn(SetTemplate.Fields.Description, False) & " must be selected."
                     Exit Sub
                 End If
-                If setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Site_Guid)) Is DBNull.Value Then
+                If setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)) Is DBNull.Value Then
                     sErr = siteTable.Fn(Global.Unique.CAIRS.Common.Schema.Site.Fields.Site_Name, False) & " must be selected. If no site exists in dropdown then Sites must be added to the Number Plan for this number under the System Admin Menu."
                     Exit Sub
                 End If
-                Dim siteGuid As Guid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Site_Guid)), Guid)
+                Dim siteGuid As Guid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)), Guid)
                 If siteGuid = Guid.Empty Then
                     sErr = siteTable.Fn(Global.Unique.CAIRS.Common.Schema.Site.Fields.Site_Name, False) & " must be selected. If no site exists in dropdown then Sites must be added to the Number Plan for this number under the System Admin Menu."
                     Exit Sub
@@ -577,7 +577,7 @@ Public Class Frm_SwitchSyncImport_NeedData
                 ' first.
                 If buttonNumber > 1 Then
                     Dim sDn As String = CType(dtrDataRow(setDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Directory_Extension, False)), String)
-                    Dim switchGuid As Guid = CType(dtrDataRow(setDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Switch_Guid, False)), Guid)
+                    Dim switchGuid As Guid = CType(dtrDataRow(setDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False)), Guid)
                     Dim result As MsgBoxResult
                     Dim ms As New ModelState("SwitchSync.SELECT.VERIFYDIRECTORYASSIGNMENT")
 
@@ -646,7 +646,7 @@ Public Class Frm_SwitchSyncImport_NeedData
                 Dim portDtlFilterDataRow As DataRow = portDtlFilterDataTable.Rows(0)
                 ' Group_Number is read as Byte, so 0 is the only value rejected here. A stored
                 ' value above 255 makes the cast throw OverflowException.
-                Dim groupNumber As Byte = CType(portDtlFilterDataRow(keyFeatureView.Fn(SwitchSyncKeyFeatureList.Fields.Group_Number)), Byte)
+                Dim groupNumber As Byte = CType(portDtlFilterDataRow(keyFeatureView.Fn(SwitchSyncKeyFeatureList.Fields.GroupNumber)), Byte)
                 If groupNumber = 0 Then
                     sErr = "Group Number must be greater than 0"
                 ElseIf groupNumber > 0 Then

@@ -1042,7 +1042,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         '=======================================================================
         'Build Search Group for reference table
         '=======================================================================
-        Dim dropDownSearchGroup As New Group(SearchOperator.Any)
+        Dim dropDownSearchGroup As New Unique.Utilities.Search.Group(SearchOperator.Any)
 
         ' These are the distinct key values from both the base column and the _CAIRS column; nulls
         ' are skipped in BuildSearchGroup.

@@ -75,7 +75,7 @@ Public Class Frm_TabSystemSettingsDetailsGenMenu
 
             If dtSettings.Rows.Count > 0 Then
                 Dim settingRow As DataRow = dtSettings.Rows(0)
-                Dim settingName As String = CStr(settingRow(Unique.CAIRS.Common.Schema.SystemSettings.Fields.SettingName.ToString))
+                Dim settingName As String = CStr(settingRow(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Name.ToString))
             End If
         End If
 

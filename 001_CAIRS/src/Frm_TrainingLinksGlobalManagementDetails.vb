@@ -17,7 +17,7 @@ Public Class Frm_TrainingLinksGlobalManagementDetails
         Dim emptyDS As New TrainingLinks
         ' HelpKey is made read-only before the grid is built from this DataSet, so existing keys
         ' can't be changed from this screen.
-        Display.Properties.ColumnReadOnly(ds.Tables(0).Columns(emptyDS.Fn(TrainingLinks.Fields.HelpKey, False))) = True
+        Display.Properties.ColumnReadOnly(ds.Tables(0).Columns(emptyDS.Fn(TrainingLinks.Fields.Help_Key, False))) = True
         Return LoadList(ds)
     End Function
 
@@ -72,7 +72,7 @@ Public Class Frm_TrainingLinksGlobalManagementDetails
     Private Function DoValidateGrid() As Boolean
 
         Dim dummyInMemory As New Common.Schema.InMemory.TrainingLinks
-        Dim urlColName As String = dummyInMemory.Fn(Common.Schema.InMemory.TrainingLinks.Fields.HelpURL, False)
+        Dim urlColName As String = dummyInMemory.Fn(Common.Schema.InMemory.TrainingLinks.Fields.URL, False)
 
         With Me.GridControl1.UltraGrid
             ''Make sure all rows are committed

@@ -86,7 +86,7 @@ Public Class Frm_TrainingLinksMenu
 
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim dummyInmem As New Common.Schema.InMemory.TrainingLinks
-        Dim helpURLColName As String = dummyInmem.Fn(Common.Schema.InMemory.TrainingLinks.Fields.HelpURL, False)
+        Dim helpURLColName As String = dummyInmem.Fn(Common.Schema.InMemory.TrainingLinks.Fields.URL, False)
         ' Opening a record launches its URL instead of showing an edit form. A null value is
         ' converted to a string first.
         TrainingLinksUtility.OpenHelpLink(Unique.Utilities.StringManip.ObjectToCStr(row.Cells(helpURLColName).Value), Me)

@@ -359,6 +359,13 @@ Public Class GroupNavControl
         Return False
     End Function
 
+    ''' <summary>A core menu item's form is not a menu form: it is created from the item's form type and shown over the main window.</summary>
+    Private Sub OpenFormFromMenu_CoreMenuItem(ByVal menuItem As Unique.Utilities.Menu.MenuItem)
+        Dim frm = DirectCast(Activator.CreateInstance(New FormClassAndInstance(menuItem).FormObjectType()), Form)
+        Main.PositionToMainForm(frm)
+        frm.Show(Main.MenuFormManager)
+    End Sub
+
     Private Function OpenFormFromMenu_CAIRSMenuForm(ByVal menuItem As Unique.Utilities.Menu.MenuItem, Optional ByVal openSubMenuOnly As Boolean = False, Optional ByVal isLogHistory As Boolean = True) As Boolean
         Dim actualMenu = menuItem
         Dim possibleFavoriteCollection = TryCast(menuItem, Unique.Utilities.Menu.FavoriteMenuItem)

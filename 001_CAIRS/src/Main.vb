@@ -129,6 +129,19 @@ Public Module Main
     End Sub
 
     ''' <summary>
+    ''' Centres a WPF window (the report designer) over the main window. A maximized window is left
+    ''' as it is.
+    ''' </summary>
+    Public Sub PositionToMainForm(ByVal wnd As System.Windows.Window)
+        If wnd Is Nothing OrElse wnd.WindowState = System.Windows.WindowState.Maximized Then Exit Sub
+        Dim width As Double = If(Double.IsNaN(wnd.Width), wnd.ActualWidth, wnd.Width)
+        Dim height As Double = If(Double.IsNaN(wnd.Height), wnd.ActualHeight, wnd.Height)
+        wnd.WindowStartupLocation = System.Windows.WindowStartupLocation.Manual
+        wnd.Left = PositionFormGetLeft(CInt(width))
+        wnd.Top = PositionFormGetTop(CInt(height))
+    End Sub
+
+    ''' <summary>
     ''' The key that recovers a window placed off the screen: Ctrl+F11 moves it to the top left
     ''' corner (the main window has the same key).
     ''' </summary>

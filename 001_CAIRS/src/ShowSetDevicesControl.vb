@@ -140,8 +140,8 @@ Public Class ShowSetDevicesControl
         Dim sai As New EquipmentServiceAssignedItem
         ' Column names come from the field enum, so the table must hold both date columns under
         ' these names.
-        Dim installDateCaption As String = sai.Fn(EquipmentServiceAssignedItem.Fields.InstallDate, False)
-        Dim deleteDateCaption As String = sai.Fn(EquipmentServiceAssignedItem.Fields.EquipmentDeletedDate, False)
+        Dim installDateCaption As String = sai.Fn(EquipmentServiceAssignedItem.Fields.Install_Date, False)
+        Dim deleteDateCaption As String = sai.Fn(EquipmentServiceAssignedItem.Fields.Delete_Date, False)
 
         ' A null delete date passes and the install date is not read. An equal delete and install
         ' date passes; only a strictly earlier delete date fails.

@@ -112,6 +112,17 @@ Public Class WinController
         DisplayMessage.ShowMessage(msg, MsgBoxStyle.Information, "Record In Use")
     End Sub
 
+    ''' <summary>
+    ''' Shows the warnings an action left in its ModelState ("WarningCollection", a list of messages,
+    ''' as the switch sync writes it), one per line; does nothing when there are none.
+    ''' </summary>
+    Public Shared Sub ShowWarningFromModelStateIfAny(ByVal p_modelState As ModelState, Optional ByVal owner As Form = Nothing)
+        If p_modelState Is Nothing OrElse Not p_modelState.HashTable.ContainsKey("WarningCollection") Then Exit Sub
+        Dim warnings As IEnumerable(Of String) = TryCast(p_modelState.HashTable("WarningCollection"), IEnumerable(Of String))
+        If warnings Is Nothing OrElse Not warnings.Any() Then Exit Sub
+        DisplayMessage.ShowMessage(owner, String.Join(Environment.NewLine, warnings), "Warning", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning)
+    End Sub
+
     ''' <summary>Releases the current user's lock on a record (Maintenance.UnlockRecord); False when the request failed.</summary>
     Public Shared Function UnlockRecord(ByVal recordGuid As Guid, Optional ByVal parentForm As Form = Nothing, Optional ByVal showErrors As Boolean = True) As Boolean
         Dim unlockModel As New ModelState("Maintenance.UnlockRecord")

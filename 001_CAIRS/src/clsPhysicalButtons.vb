@@ -41,7 +41,7 @@ Public Class clsPhysicalButtons
             If CType(dtRow, DataRow).RowState = DataRowState.Deleted Then Continue For
             Dim guid As Guid = GuidHelper.ObjectToGuid(dtRow("GUID"))
             If Not guid = physicalButtonGuid Then Continue For
-            Return ConvHelper.TryByte(dtRow(stb.Fn(SetTypeButton.Fields.ButtonType, False)))
+            Return ConvHelper.TryByte(dtRow(stb.Fn(SetTypeButton.Fields.Button_Type, False)))
         Next
         ' Returns Nothing when no live row has this GUID.
         Return Nothing
@@ -64,7 +64,7 @@ Public Class clsPhysicalButtons
     Friend Function GetPhysicalButtonRowsByButtonType(ByVal buttonType As Unique.DTO.Table.SetTypeButton.ButtonType) As DataRow()
         ' Select without a row-state argument returns current rows only, so deleted rows are
         ' excluded.
-        Dim resultRows As DataRow() = Me.dt_Buttons.Select(SetTypeButton.Fields.ButtonType.ToString & "=" & CStr(CByte(buttonType)))
+        Dim resultRows As DataRow() = Me.dt_Buttons.Select(SetTypeButton.Fields.Button_Type.ToString & "=" & CStr(CByte(buttonType)))
 
         Return resultRows
     End Function
@@ -74,7 +74,7 @@ Public Class clsPhysicalButtons
         For Each dtRow As DataRow In Me.dt_Buttons.Rows
             If CType(dtRow, DataRow).RowState = DataRowState.Deleted Then Continue For
 
-            Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(dtRow(SetTypeButton.Fields.ButtonType.ToString), Unique.DTO.Table.SetTypeButton.ButtonType)
+            Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(dtRow(SetTypeButton.Fields.Button_Type.ToString), Unique.DTO.Table.SetTypeButton.ButtonType)
             Dim _ref As ReferenceValue(Of Int32) = Nothing
             If Not dicResult.TryGetValue(buttonType, _ref) Then
                 ' The counter is a reference, so incrementing it below updates the stored entry
@@ -227,14 +227,14 @@ Public Class clsPhysicalButtons
         For Each dtRow As DataRow In Me.dt_Buttons.Rows
             If CType(dtRow, DataRow).RowState = DataRowState.Deleted Then Continue For
 
-            Dim nBType As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.ButtonType, False)))
+            Dim nBType As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.Button_Type, False)))
             ' Name, size, location and GUID are cast directly, so a DBNull in any of them throws
             ' and stops loading.
             Dim strName As String = CStr(dtRow(stb.Fn(SetTypeButton.Fields.Name, False)))
             Dim nWidth As Int32 = CInt(dtRow(stb.Fn(SetTypeButton.Fields.Width, False)))
             Dim nHeight As Int32 = CInt(dtRow(stb.Fn(SetTypeButton.Fields.Height, False)))
-            Dim nForeColor As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.ForeColor, False)))
-            Dim nTextAlign As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.TextAlign, False)))
+            Dim nForeColor As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.Text_Color, False)))
+            Dim nTextAlign As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.Text_Alignment, False)))
             ' A stored TextAlign of 0 is replaced by 32, so the control is never given 0.
             If nTextAlign = 0 Then
                 nTextAlign = 32
@@ -306,10 +306,10 @@ Public Class clsPhysicalButtons
 
         dr(stb.Fn(SetTypeButton.Fields.Width, False)) = p_button.Width
         dr(stb.Fn(SetTypeButton.Fields.Height, False)) = p_button.Height
-        dr(stb.Fn(SetTypeButton.Fields.TextAlign, False)) = p_button.TextAlign
-        dr(stb.Fn(SetTypeButton.Fields.ForeColor, False)) = ColorTranslator.ToWin32(p_button.ForeColor)
+        dr(stb.Fn(SetTypeButton.Fields.Text_Alignment, False)) = p_button.TextAlign
+        dr(stb.Fn(SetTypeButton.Fields.Text_Color, False)) = ColorTranslator.ToWin32(p_button.ForeColor)
         dr(stb.Fn(SetTypeButton.Fields.Name, False)) = p_button.Name
-        dr(stb.Fn(SetTypeButton.Fields.ButtonType, False)) = p_button.Type
+        dr(stb.Fn(SetTypeButton.Fields.Button_Type, False)) = p_button.Type
         dr(stb.Fn(SetTypeButton.Fields.LocationY, False)) = p.Y
         dr(stb.Fn(SetTypeButton.Fields.LocationX, False)) = p.X
         ' Ties the row to the set being edited, so it is saved under that set.
@@ -344,7 +344,7 @@ Public Class clsPhysicalButtons
                     ' row's values here; the match below checks RowState again so a deleted row is
                     ' never written.
                     If CType(dtRow, DataRow).RowState <> DataRowState.Deleted Then
-                        nType = CInt(CType(dtRow, DataRow)(stbNew.Fn(SetTypeButton.Fields.ButtonType, False)))
+                        nType = CInt(CType(dtRow, DataRow)(stbNew.Fn(SetTypeButton.Fields.Button_Type, False)))
                         nName = CInt(CType(dtRow, DataRow)(stbNew.Fn(SetTypeButton.Fields.Name, False)))
                     End If
                     'Update properties in the datatable
@@ -354,8 +354,8 @@ Public Class clsPhysicalButtons
                         Dim bLoc As Point = cntrl.Location
                         dtRow(stbNew.Fn(SetTypeButton.Fields.Width, False)) = cntrl.Width
                         dtRow(stbNew.Fn(SetTypeButton.Fields.Height, False)) = cntrl.Height
-                        dtRow(stbNew.Fn(SetTypeButton.Fields.TextAlign, False)) = cntrl.TextAlign
-                        dtRow(stbNew.Fn(SetTypeButton.Fields.ForeColor, False)) = ColorTranslator.ToWin32(cntrl.ForeColor)
+                        dtRow(stbNew.Fn(SetTypeButton.Fields.Text_Alignment, False)) = cntrl.TextAlign
+                        dtRow(stbNew.Fn(SetTypeButton.Fields.Text_Color, False)) = ColorTranslator.ToWin32(cntrl.ForeColor)
                         dtRow(stbNew.Fn(SetTypeButton.Fields.LocationY, False)) = bLoc.Y
                         dtRow(stbNew.Fn(SetTypeButton.Fields.LocationX, False)) = bLoc.X
                         dtRow(stbNew.Fn(SetTypeButton.Fields.SetGUID, False)) = m_SetGUID
@@ -460,7 +460,7 @@ Public Class clsPhysicalButtons
         For Each dtRow As DataRow In Me.dt_Buttons.Rows
             If CType(dtRow, DataRow).RowState <> DataRowState.Deleted Then
                 Dim nName As Integer = dtRow(SetTypeButton.Fields.Name.ToString)
-                Dim nType As Integer = dtRow(SetTypeButton.Fields.ButtonType)
+                Dim nType As Integer = dtRow(SetTypeButton.Fields.Button_Type)
                 Dim btnGuid As Guid = dtRow(SetTypeButton.Fields.GUID)
                 ' Closes the gap left by a removed number so names stay 1..n per type, which
                 ' GetButtonNumber relies on. Removing "2" from 1..4 renames 3 to 2 and 4 to 3.

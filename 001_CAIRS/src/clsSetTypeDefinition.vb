@@ -79,8 +79,8 @@ Public Class clsSetTypeDefinition
         Dim dt As DataTable = ds.Tables(0)
         Dim dr As DataRow = dt.NewRow
         dr(Schema.SetType.Fields.GUID.ToString) = m_SetTypeGUID
-        dr(Schema.SetType.Fields.SetTypeName.ToString) = ""
-        dr(Schema.SetType.Fields.CategoryType.ToString) = Schema.SetType.CategoryType.Carpet
+        dr(Schema.SetType.Fields.Set_Type_Name.ToString) = ""
+        dr(Schema.SetType.Fields.Set_Category.ToString) = Schema.SetType.CategoryType.Carpet
         dr(Schema.SetType.Fields.SuppressOperatingSystemRestart.ToString) = 0
         dr(Schema.SetType.Fields.OperatingSystemByte.ToString) = 0
         dr(Schema.SetType.Fields.SupervisorPassword.ToString) = 0

@@ -65,14 +65,14 @@ Public Class clsSetTypeSwitchAssignment
         dsSetTypeSwitchAssignment = msSwitchType.HashTable("DataSet")
         Dim dt As DataTable = dsSetTypeSwitchAssignment.Tables(0)
         Dim dr As DataRow = dt.NewRow
-        dr(Schema.SetTypeBySwitchType.Fields.SetType.ToString) = SetTypeGUID
+        dr(Schema.SetTypeBySwitchType.Fields.SetTypeGUID.ToString) = SetTypeGUID
 
         ' Replaces the GUID set in the constructor. This value becomes both the row GUID and the
         ' key for the virtual button list.
         SwitchTypeGUID = Guid.NewGuid()
         dr(Schema.SetTypeBySwitchType.Fields.GUID.ToString) = SwitchTypeGUID
 
-        dr(Schema.SetTypeBySwitchType.Fields.ListOfSwitchTypes.ToString) = SwitchType
+        dr(Schema.SetTypeBySwitchType.Fields.SwitchType.ToString) = SwitchType
 
         dt.Rows.Add(dr)
 
@@ -129,7 +129,7 @@ Public Class clsSetTypeSwitchAssignment
         Dim oSetType As New Schema.SetTypeBySwitchType
         ' Expects the SELECT to return a row; with none, Rows(0) throws. ToString gives the enum
         ' name, or the number for an undefined value.
-        Dim p_SwitchType As Unique.DTO.Table.Switch.SwitchType = dt.Rows(0)(oSetType.Fn(Schema.SetTypeBySwitchType.Fields.ListOfSwitchTypes))
+        Dim p_SwitchType As Unique.DTO.Table.Switch.SwitchType = dt.Rows(0)(oSetType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType))
         m_SwitchTypeName = p_SwitchType.ToString()
 
         dsVirtualButtons = msVirtualButtons.HashTable("DataSet")

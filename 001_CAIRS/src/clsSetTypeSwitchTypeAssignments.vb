@@ -48,7 +48,7 @@ Public Class clsSetTypeSwitchTypeAssignments
 
         Dim ds As DataSet = ms_SwitchType.HashTable("DataSet")
         Dim oSwitchAssignSchema As New Schema.SetTypeBySwitchType
-        Dim dtSwitchType As DataTable = ds.Tables(Display.Properties.DropDownTableName(oSwitchAssignSchema.Fn(Schema.SetTypeBySwitchType.Fields.ListOfSwitchTypes)))
+        Dim dtSwitchType As DataTable = ds.Tables(Display.Properties.DropDownTableName(oSwitchAssignSchema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType)))
         Dim dlgAssigment As New FrmAddSwitchToSet(dtSwitchType)
         dlgAssigment.ShowDialog()
         ' Returns Nothing on cancel or duplicate, so callers must handle Nothing.
@@ -97,7 +97,7 @@ Public Class clsSetTypeSwitchTypeAssignments
         If p_dtSwitchType.Rows.Count > 0 Then
 
             For Each dr As DataRow In p_dtSwitchType.Rows
-                Dim switchType As Unique.DTO.Table.Switch.SwitchType = dr(oSwitchAssign.Fn(Schema.SetTypeBySwitchType.Fields.ListOfSwitchTypes))
+                Dim switchType As Unique.DTO.Table.Switch.SwitchType = dr(oSwitchAssign.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType))
                 Dim switchTypeName As String = switchType.ToString
 
                 Dim switchId As Integer = switchType

@@ -120,12 +120,12 @@ Public Class clsWorkOrder
         Get
             Dim wov As New View.WorkOrderStatic
             Dim WorkOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
-            Return CType(WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderStatus)), WorkOrderMain.CurrentStatus)
+            Return CType(WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Current_Status)), WorkOrderMain.CurrentStatus)
         End Get
         Set(value As WorkOrderMain.CurrentStatus)
             Dim wov As New View.WorkOrderStatic
             Dim WorkOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
-            WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderStatus)) = value
+            WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Current_Status)) = value
         End Set
     End Property
 
@@ -150,7 +150,7 @@ Public Class clsWorkOrder
         Get
             Dim wov As New View.WorkOrderStatic
             Dim workOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
-            Return workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.CloseDate))
+            Return workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Close_Date))
         End Get
         Set(value As DateTime)
             Dim wov As New View.WorkOrderStatic
@@ -158,9 +158,9 @@ Public Class clsWorkOrder
             ' Nothing (DateTime.MinValue) and any date in year 9999 are stored as DBNull. All
             ' other dates are stored unchanged.
             If value.Year = 9999 OrElse value = Nothing Then
-                WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.CloseDate)) = DBNull.Value
+                WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Close_Date)) = DBNull.Value
             Else
-                WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.CloseDate)) = value
+                WorkOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Close_Date)) = value
             End If
         End Set
     End Property
@@ -424,13 +424,13 @@ Public Class clsWorkOrder
         Dim wov As New View.WorkOrderStatic
         Dim workOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
         Dim woRow As DataRow = workOrderTable.Rows(0)
-        woRow(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderStatus)) = newStatus
+        woRow(wov.Fn(View.WorkOrderStatic.Fields.Current_Status)) = newStatus
     End Sub
     Public Function GetWorkOrderStatus(ByVal workOrderGUID As Guid) As WorkOrderMain.CurrentStatus
         Dim wov As New View.WorkOrderStatic
         Dim workOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
         Dim woRow As DataRow = workOrderTable.Rows(0)
-        Return woRow(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderStatus))
+        Return woRow(wov.Fn(View.WorkOrderStatic.Fields.Current_Status))
     End Function
 
     ''' <summary>
@@ -890,8 +890,8 @@ Public Class clsWorkOrder
         '--- We need to set this in the set Property, and in this call, because the CloseDate set changes its value if the Year = 9999
         SetWorkOrderStatus(woGUID, woStatus)
         If workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderGUID)).ToString = woGUID.ToString Then
-            workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderStatus)) = cs
-            workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.CloseDate)) = Now
+            workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Current_Status)) = cs
+            workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Close_Date)) = Now
         End If
         CloseWorkOrderPackage(woGUID)
     End Sub
@@ -911,7 +911,7 @@ Public Class clsWorkOrder
     Private Sub UpdateWorkOrderTimeFrame(ByVal timeFrame As Byte)
         Dim wov As New View.WorkOrderStatic
         Dim workOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
-        workOrderTable.Rows(0)(View.WorkOrderStatic.Fields.CurrentTimeFrame.ToString) = timeFrame
+        workOrderTable.Rows(0)(View.WorkOrderStatic.Fields.Current_Time_Frame.ToString) = timeFrame
         m_CurrentTimeFrame = timeFrame
     End Sub
 End Class

@@ -58,7 +58,7 @@ Public Class clsWorkOrderActivityLogger
         dr(wfa.Fn(WorkOrderActivity.Fields.WorkOrderActivityGUID)) = Guid.NewGuid
         dr(wfa.Fn(WorkOrderActivity.Fields.UniqueCreateDate)) = Now
         dr(wfa.Fn(WorkOrderActivity.Fields.SourceCodeEnum)) = m_SrcCode
-        dr(wfa.Fn(WorkOrderActivity.Fields.WorkOrderGUID)) = m_WorkOrderGUID
+        dr(wfa.Fn(WorkOrderActivity.Fields.OrderGUID)) = m_WorkOrderGUID
 
         ' The creator is always the logged-in user, never a caller-supplied value.
         dr(wfa.Fn(WorkOrderActivity.Fields.UniqueCreator)) = ApplicationData.Privileges.UserGUID
@@ -67,10 +67,10 @@ Public Class clsWorkOrderActivityLogger
         ' status.
         If Not m_ActiveWorkCenter Is Nothing Then
             dr(wfa.Fn(WorkOrderActivity.Fields.WorkCenterInfoGUID)) = m_ActiveWorkCenter.ControlKeyGUID
-            dr(wfa.Fn(WorkOrderActivity.Fields.WorkCenterStatus)) = m_ActiveWorkCenter.WorkCenterStatus
+            dr(wfa.Fn(WorkOrderActivity.Fields.Work_Center_Status)) = m_ActiveWorkCenter.WorkCenterStatus
         Else
             dr(wfa.Fn(WorkOrderActivity.Fields.WorkCenterInfoGUID)) = DBNull.Value
-            dr(wfa.Fn(WorkOrderActivity.Fields.WorkCenterStatus)) = WorkOrderMain.CurrentStatus.Draft
+            dr(wfa.Fn(WorkOrderActivity.Fields.Work_Center_Status)) = WorkOrderMain.CurrentStatus.Draft
         End If
         dr(wfa.Fn(WorkOrderActivity.Fields.WorkOrderStatus)) = m_WorkOrderStatus
         dr(wfa.Fn(WorkOrderActivity.Fields.Action)) = msg

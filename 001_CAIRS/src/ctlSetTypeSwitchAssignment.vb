@@ -177,7 +177,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
         For rowIndex As Integer = 0 To Me.grdSwitch.UltraGrid.Rows.Count - 1
             Dim row As UltraGridRow = Me.grdSwitch.UltraGrid.Rows(rowIndex)
             ' Matches the displayed cell text against the enum name of the button type.
-            Dim cellVal As String = row.Cells(SetTypeVirtualButton.Fields.btype.ToString).Text
+            Dim cellVal As String = row.Cells(SetTypeVirtualButton.Fields.Button_Type.ToString).Text
             If cellVal = cbt.ToString Then
                 arrayOfRowIndexes.Add(row.Cells(SetTypeVirtualButton.Fields.btnnum.ToString).Value.ToString)
             End If
@@ -205,10 +205,10 @@ Partial Public Class ctlSetTypeSwitchAssignment
         ' Only unsaved (Added) rows of this type are seen, sorted by btnnum. Generation resumes at
         ' the group after the highest-numbered one. With none, startNum is 0, so groups run 0
         ' through numSwitches.
-        Dim dvDeletedRows As New DataView(m_dtVirtualButtons, SetTypeVirtualButton.Fields.btype.ToString & "=" & CStr(CByte(cbt)), SetTypeVirtualButton.Fields.btnnum.ToString, DataViewRowState.Added)
+        Dim dvDeletedRows As New DataView(m_dtVirtualButtons, SetTypeVirtualButton.Fields.Button_Type.ToString & "=" & CStr(CByte(cbt)), SetTypeVirtualButton.Fields.btnnum.ToString, DataViewRowState.Added)
         Dim startNum As Integer = 0
         If dvDeletedRows.Count > 0 Then
-            startNum = 1 + CInt(dvDeletedRows.Item(dvDeletedRows.Count - 1).Row(refTbl.Fn(SetTypeVirtualButton.Fields.grp_num, False)))
+            startNum = 1 + CInt(dvDeletedRows.Item(dvDeletedRows.Count - 1).Row(refTbl.Fn(SetTypeVirtualButton.Fields.Group_Number, False)))
         End If
 
         Dim maxExceeded As Boolean = False
@@ -251,11 +251,11 @@ Partial Public Class ctlSetTypeSwitchAssignment
                     Dim drVirtBtn As DataRow = m_dtVirtualButtons.NewRow
                     drVirtBtn(SetTypeVirtualButton.Fields.virtbtn_ID.ToString) = Guid.NewGuid
                     ' Stored as the enum value. The DataView filter above compares it as a byte.
-                    drVirtBtn(SetTypeVirtualButton.Fields.btype.ToString) = cbt
+                    drVirtBtn(SetTypeVirtualButton.Fields.Button_Type.ToString) = cbt
                     drVirtBtn(SetTypeVirtualButton.Fields.btnnum.ToString) = btnseq
                     drVirtBtn(SetTypeVirtualButton.Fields.button_ID.ToString) = drSwitch(SetTypeButton.Fields.button_ID.ToString)
-                    drVirtBtn(SetTypeVirtualButton.Fields.grp_num.ToString) = SwitchInc
-                    drVirtBtn(SetTypeVirtualButton.Fields.setTBySwitchType_ID.ToString) = m_SetTypeBySwitchTypeGUID
+                    drVirtBtn(SetTypeVirtualButton.Fields.Group_Number.ToString) = SwitchInc
+                    drVirtBtn(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString) = m_SetTypeBySwitchTypeGUID
                     m_dtVirtualButtons.Rows.Add(drVirtBtn)
                 End If
             Next
@@ -271,7 +271,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
                 ' column order.
                 If pBtnID = CType(vbtn(1), Guid) Then
                     'already in table, check if it's the same group number.  Return false if it is
-                    If groupNum = CInt(vbtn(SetTypeVirtualButton.Fields.grp_num.ToString)) Then
+                    If groupNum = CInt(vbtn(SetTypeVirtualButton.Fields.Group_Number.ToString)) Then
                         bolNotInVirtTable = False
                         Exit For
                     Else
@@ -324,7 +324,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
         For Each row As DataRow In dtVirtBtns.Rows
             If row.RowState <> DataRowState.Deleted Then
 
-                If CByte(selBtnType) = CByte(row(SetTypeVirtualButton.Fields.btype.ToString)) Then
+                If CByte(selBtnType) = CByte(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) Then
 
                     ' Slots are marked by the count of existing rows of this type, not by their
                     ' btnnum values.
@@ -346,7 +346,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
     ''' </summary>
     Private Sub ugSwitch_AfterRowInsert(ByVal sender As Object, ByVal e As RowEventArgs) Handles ugSwitch.AfterRowInsert
         e.Row.Cells(SetTypeVirtualButton.Fields.virtbtn_ID.ToString).Value = Guid.NewGuid
-        e.Row.Cells(SetTypeVirtualButton.Fields.setTBySwitchType_ID.ToString).Value = m_SetTypeBySwitchTypeGUID
+        e.Row.Cells(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString).Value = m_SetTypeBySwitchTypeGUID
     End Sub
 
     Private Sub txtBeginningNumber_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBeginningNumber.TextChanged

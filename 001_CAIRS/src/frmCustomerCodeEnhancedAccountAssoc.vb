@@ -81,10 +81,10 @@ Public Class FrmCustomerCodeEnhancedAccountAssoc
             DisplayMessage.ShowErrorForm(Me, New UniqueException("ModelState did not contain expected data row."), Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
         Else
             Dim mainRow = detailData.Tables(0).Rows(0)
-            Dim newDetailSearchGuid = GuidHelper.ObjectToGuid(mainRow(BillingAccount.Fields.BillingAccountGUID.ToString()))
+            Dim newDetailSearchGuid = GuidHelper.ObjectToGuid(mainRow(BillingAccount.Fields.GUID.ToString()))
             ' If AccountType cannot be read as a byte, account type 1 is passed to the detail
             ' window.
-            Dim newDetailSearchType = ConvHelper.TryByte(mainRow(BillingAccount.Fields.AccountType.ToString()), CByte(1))
+            Dim newDetailSearchType = ConvHelper.TryByte(mainRow(BillingAccount.Fields.Account_Type.ToString()), CByte(1))
 
             Dim child As New FrmBillingAccountMain(Nothing, newDetailSearchType, Nothing)
             child.ShowForm(newDetailSearchGuid)

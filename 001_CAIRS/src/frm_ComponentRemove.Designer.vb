@@ -53,7 +53,7 @@ Partial Class frm_ComponentRemove
         'btnDropComponent
         '
         Me.btnDropComponent.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.btnDropComponent.Image = My.Resources.Resources.Delete
+        Me.btnDropComponent.Image = My.Resources.Images.Delete
         Me.btnDropComponent.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.btnDropComponent.Name = "btnDropComponent"
         Me.btnDropComponent.Size = New System.Drawing.Size(167, 22)

@@ -259,17 +259,17 @@ Public Class frm_ComponentSearch
             Dim componentKeyValue As String = ""
 
             If SelectedComponent = "SetDevices" Then
-                componentKeyValue = Convert.ToString(e.RowManager.Item(View.ConfiguredSetsLocation.Fields.PrimaryNumber.ToString))
+                componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.ConfiguredSetsLocation.Fields.Primary_Number.ToString))
             ElseIf SelectedComponent = "Circuits" Then
                 componentKeyValue = Convert.ToString(e.RowManager.Item(Circuit.Fields.Name.ToString))
             ElseIf SelectedComponent = "CellPhones" Then
                 componentKeyValue = Convert.ToString(e.RowManager.Item(CellPhoneMain.Fields.FriendlyName.ToString))
             ElseIf SelectedComponent = "AS5300Sets" Then
-                componentKeyValue = Convert.ToString(e.RowManager.Item(View.AS5300MenuList.Fields.Set_Number.ToString))
+                componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.AS5300MenuList.Fields.Set_Number.ToString))
             ElseIf SelectedComponent = "CiscoSets" Then
-                componentKeyValue = Convert.ToString(e.RowManager.Item(View.CiscoMenuListPrimary.Fields.Set_Number.ToString))
+                componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.CiscoMenuListPrimary.Fields.Set_Number.ToString))
             ElseIf SelectedComponent = "StandardSetDevice" Then
-                componentKeyValue = Convert.ToString(e.RowManager.Item(View.StandardSetPrimaryNumber.Fields.SearchNumber.ToString))
+                componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.StandardSetPrimaryNumber.Fields.SearchNumber.ToString))
             End If
 
             Dim item As OrderComponentItem = Me.AssignRow_BuildComponent(sender, e, SelectedComponent, componentKeyValue)
@@ -328,8 +328,8 @@ Public Class frm_ComponentSearch
 
 
         'Added order status to evaluate if a related o or t conflict exists for a certain component.  
-        sg_or.AddItemToSearch(New Search.Item(RelatedTandO.Fn(Schema.View.RelatedOrdersAndTroubles.Fields.WorkOrderStatus), "=", "Open", DbType.String))
-        sg_or.AddItemToSearch(New Search.Item(RelatedTandO.Fn(Schema.View.RelatedOrdersAndTroubles.Fields.WorkOrderStatus), "=", "OnHold", DbType.String))
+        sg_or.AddItemToSearch(New Search.Item(RelatedTandO.Fn(Schema.View.RelatedOrdersAndTroubles.Fields.Current_Status), "=", "Open", DbType.String))
+        sg_or.AddItemToSearch(New Search.Item(RelatedTandO.Fn(Schema.View.RelatedOrdersAndTroubles.Fields.Current_Status), "=", "OnHold", DbType.String))
 
         sg.AddGroupToSearch(sg_or)
 
@@ -585,7 +585,7 @@ Public Class frm_ComponentSearch
             Dim accountGUID As New Guid(i.RowManagerForClickedRow.RelatedDataRow(billAcctSchema.Fn(Schema.View.BillingAccountList.Fields.GUID)).ToString)
             ' CInt throws on a DBNull account type. The billing account form needs the type at
             ' construction, so it cannot be left out.
-            Dim accountType As Integer = CInt(i.RowManagerForClickedRow.RelatedDataRow(billAcctSchema.Fn(Schema.View.BillingAccountList.Fields.AccountType)))
+            Dim accountType As Integer = CInt(i.RowManagerForClickedRow.RelatedDataRow(billAcctSchema.Fn(Schema.View.BillingAccountList.Fields.Account_Type)))
             Me.editAccount(accountGUID, Me.frmParent.WorkOrderGUID, accountType)
             Me.frmParent.GetRelatedRecords()
         Catch ex As Exception

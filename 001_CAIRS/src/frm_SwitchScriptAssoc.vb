@@ -57,7 +57,7 @@ Public Class frm_SwitchScriptAssoc
         ' rows.
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Override.ActiveRowAppearance.BackColor = Drawing.Color.White
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Override.ActiveRowAppearance.ForeColor = Drawing.Color.Black
-        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.ID.ToString()).Hidden = True
+        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.GUID.ToString()).Hidden = True
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.SwitchTypeName.ToString()).Hidden = True
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.SwitchID.ToString()).Hidden = True
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.ScriptID.ToString()).Hidden = True

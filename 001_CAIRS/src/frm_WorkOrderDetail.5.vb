@@ -80,7 +80,7 @@ Partial Public Class frm_WorkOrderDetail
         ' Throws if the header table has no rows; CStr also throws if the number is DBNull.
         Dim dt As DataTable = ds.Tables("WorkOrderHeader")
         Dim dr As DataRow = dt.Rows(0)
-        Return CStr(dr(WorkOrderHeader.Fields.WorkOrderNumber.ToString))
+        Return CStr(dr(WorkOrderHeader.Fields.Order_Number.ToString))
     End Function
 
 #Region " COM code "
@@ -130,21 +130,21 @@ Partial Public Class frm_WorkOrderDetail
 
             m_parentForm.WorkOrderInfo = New Common.WorkOrderInfo(workOrderAdjustableDT.Rows(0), False)
             If m_modelState.HashTable.ContainsKey("WorkOrderPackageObject") Then
-                m_parentForm.WorkOrderInfo.PackageGUID = CType(m_modelState.HashTable("WorkOrderPackageObject"), DTOBasic).GUID
+                m_parentForm.WorkOrderInfo.PackageGUID = CType(m_modelState.HashTable("WorkOrderPackageObject"), Unique.DTO.Table.WorkPackage.DTOBasic).GUID
             End If
 
 
             ' An empty creator is filled with the current user before amcWorkOrder2 binds the
             ' table, so the grid shows it.
-            If Unique.Utilities.GuidHelper.IsGuidValueEmpty(workOrderStaticDT.Rows(0).Item(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.CreatorGUID))) Then
-                workOrderStaticDT.Rows(0).Item(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.CreatorGUID)) = Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID
+            If Unique.Utilities.GuidHelper.IsGuidValueEmpty(workOrderStaticDT.Rows(0).Item(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Created_By_User_GUID))) Then
+                workOrderStaticDT.Rows(0).Item(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Created_By_User_GUID)) = Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID
             End If
             amcWorkOrder2.Initialize(m_WorkOrder.MainDataSet, workOrderStaticDT)
 
             amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.LastModifiedTime)).Format = "g"
             amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.LastModifiedTime)).Header.Caption = "Last Opened"
             amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.LastModifiedBy)).Header.Caption = "Last Opened By"
-            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.CreatorGUID)).Header.Caption = "Created By"
+            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Created_By_User_GUID)).Header.Caption = "Created By"
 
             m_switchGUID = Unique.Utilities.GuidHelper.ObjectToGuid(Me.m_WorkOrder.MainDataSet.Tables(scoWOAdjustable.ViewName.ToString).Rows(0)(scoWOAdjustable.Fn(Common.Schema.View.WorkOrderAdjustable.Fields.FacilityGUID)))
             ' With no facility GUID there is nothing to look up, so the default switch type is
@@ -360,7 +360,7 @@ Partial Public Class frm_WorkOrderDetail
             .AutoSizeMode = AutoSizeMode.GrowAndShrink
 
             .ColumnCount = 1
-            .ColumnStyles.Add(New ColumnStyle)
+            .ColumnStyles.Add(New System.Windows.Forms.ColumnStyle)
             .Dock = DockStyle.Fill
             .RowCount = 1
             ' Adding the label here moves it out of the flow panel, so the table holds the label
@@ -554,7 +554,7 @@ Partial Public Class frm_WorkOrderDetail
             If dtWorkOrderHeader.Rows.Count > 0 Then
                 'find direction, then put it in the drop down
                 CtlWorkOrderInfo1.utxWorkFlowSelection.Text = GetWorkFlowName(dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.WorkflowGUID.ToString).ToString)
-                CtlWorkOrderInfo1.utxWorkOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.WorkOrderNumber.ToString).ToString
+                CtlWorkOrderInfo1.utxWorkOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Order_Number.ToString).ToString
                 CtlWorkOrderInfo1.utxAltOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.AlternateOrderId.ToString).ToString
                 ' For an existing order, read-only state of description and portal request comes
                 ' from the adjustable table's column settings.
@@ -562,9 +562,9 @@ Partial Public Class frm_WorkOrderDetail
                 utxDescription.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.WorkOrderDescription.ToString).ToString
                 utxDescription.ReadOnly = descIsReadOnly
                 Dim portalIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.PortalRequest.ToString))
-                utxPortalRequest.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.PortalRequest.ToString).ToString
+                utxPortalRequest.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Portal_Request.ToString).ToString
                 utxPortalRequest.ReadOnly = portalIsReadOnly
-                CtlWorkOrderInfo1.utxDueDate.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.DueDate.ToString).ToString
+                CtlWorkOrderInfo1.utxDueDate.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Due_Date.ToString).ToString
                 CtlWorkOrderInfo1.utxWorkFlowSelection.ReadOnly = True
                 CtlWorkOrderInfo1.utxWorkOrderNumber.ReadOnly = True
                 Me.Text = CtlWorkOrderInfo1.utxWorkFlowSelection?.Value?.ToString()

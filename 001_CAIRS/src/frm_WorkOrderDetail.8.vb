@@ -549,7 +549,7 @@ Partial Public Class frm_WorkOrderDetail
                     ' The AccountType column is found by its schema field name in the grid
                     ' band. The grid row must carry that column and a value that converts to
                     ' Integer.
-                    Dim accountTypeColID As Integer = e.Row.Band.Columns(schemaSubBAcct.Fn(Schema.BillingAccount.Fields.AccountType, False)).Index
+                    Dim accountTypeColID As Integer = e.Row.Band.Columns(schemaSubBAcct.Fn(Schema.BillingAccount.Fields.Account_Type, False)).Index
                     Dim accountType As Integer = CType(e.Row.Cells(accountTypeColID).Value, Integer)
 
                     Dim frm_SrchCallingWindow As New frm_ComponentSearch(m_parentForm, "Search Accounts", False)

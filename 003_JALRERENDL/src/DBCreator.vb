@@ -220,6 +220,8 @@ Public Class DBCreator
             Try
 
                 result &= v3.UpdateVersionTableAndConvertData(RunBeforeOption.AfterTableAndViewCreation, m_CmdLineManager.ProductList)
+                ' The last pass: only it writes the Version row (CAIRSDBDefaults), once every conversion above has run.
+                result &= v3.UpdateVersionTableAndConvertData(RunBeforeOption.AfterHistoryConverted, m_CmdLineManager.ProductList)
 
             Catch ex As Exception
                 result &= vbCrLf & "** FAILED TO CONVERT DATA AND UPDATE THE VERSION NUMBER **" & vbCrLf & vbCrLf & ex.ToString

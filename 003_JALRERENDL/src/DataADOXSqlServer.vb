@@ -1005,7 +1005,7 @@ Partial Public Class DataADOXSqlServer
 
                     If CInt(cmdSql.ExecuteScalar()) > 0 Then
                         'Load the schema
-                        cmdSql.CommandText = "SELECT * FROM " & dtToCreate.TableName
+                        cmdSql.CommandText = "SELECT * FROM " & SQLAddBracketsToName(dtToCreate.TableName)
                         ' FillSchema with a DataSet adds the result under the default table name.
                         ' It is renamed at once so that the next FillSchema creates a new table
                         ' rather than merging into this one. The new table is the last in the

@@ -374,6 +374,12 @@ Public Class DBField
 
         Public Property ExcludeNullValues As Boolean
 
+        ''' <summary>
+        ''' The custom filter (by the name of its table) that a Custom_Use_Only filter applies; Nothing
+        ''' for the generic filters. The schema's Filters(name) gives the fields filtered by it.
+        ''' </summary>
+        Public Property CustomFilterTable As String
+
         Public Property SecondarySchemaRelationship As SchemaRelationship
             Get
                 Return Me.m_secondarySchemaRelationship

@@ -12,6 +12,9 @@ Imports System.Collections.Generic
     Private m_log As Boolean
     Private m_containsChunk As Boolean
     Private m_modelList As List(Of Object)
+    ''' <summary>The key the client's search controller keeps its search group under.</summary>
+    Public Const Key_SearchController_SearchGroup As String = "SearchController_SearchGroup"
+
     ''' <summary>
     ''' A Shared event, raised by every constructor call, including each copy made by ShallowCopy
     ''' and DeepCopy's rebuild.

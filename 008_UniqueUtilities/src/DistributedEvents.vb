@@ -27,6 +27,9 @@ Public Class DistributedEvents
         HealthCheck
         SessionLogout
         ShutDown
+        ' The long poll's answers that keep the client polling (DistributedEvents of the client).
+        Nothing_Found = 4
+        Events_Found_Send_To_Client = 5
 
     End Enum
 

@@ -100,6 +100,8 @@ Public Enum DbFieldDefault
     SetFalse = NumberZero
     Zero = NumberZero
     Zero_IfNotSpecified = NumberZero
+    ' The two AutoNumberSchema settings that AddRecord.AddSetting leaves out (no reset, no fiscal year).
+    DefaultValueIsBYPASS = NumberZero
     ZeroDefault = NumberZero
     Zeroes = NumberZero
     ZeroIfEmpty = NumberZero
@@ -176,7 +178,6 @@ Public Enum DbFieldDefault
     DefaultKnownValue = None
     DefaultNull = None
     DefaultValue = None
-    DefaultValueIsBYPASS = None
     DefaultWithSubFilters = None
     DefineValue = None
     DeveloperSpecified = None

@@ -9,6 +9,10 @@ Public Class ActionItem
     Public Property ImageIndexLarge As Integer
     Public Property Enabled As Boolean
     Public Property Visible As Boolean
+    ''' <summary>A picture (System.Drawing.Image) for the button, used instead of ImageIndexSmall when set.</summary>
+    Public Property SmallImage As Object
+    ''' <summary>The button's picture as the WPF action list binds it (an ImageSource), made once from the small image.</summary>
+    Public Property BindingImage As Object
 
     ''' <summary>
     ''' The caption a user reads for an action key: its root (the action class) as words, then each

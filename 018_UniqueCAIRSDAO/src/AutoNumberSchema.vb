@@ -34,7 +34,7 @@ Public Class AutoNumberSchema
         MyBase.DoSelect(p_modelState)
         ' The loader is disposed once the cycle plan is loaded into the model state.
         Using o As New Unique.Framework.ClassicBilling.CyclePlan.Data.LoadByAccountType
-            p_modelState.HashTable("Billing_CyclePlan") = o.LoadModel(AccountType.Customer) 'always use Customer cycleplan
+            p_modelState.HashTable("Billing_CyclePlan") = o.LoadModel(AccountType.Unofficial) 'always use Customer cycleplan
         End Using
 
     End Sub

@@ -104,7 +104,7 @@ Partial Class BillExecution
                     ' Only rows that carry a billed charge are counted.
                     .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled), " IS NOT ", DBNull.Value)
 
-                    callRecordFNDurb = tblCallRecordList.Fn(CallRecordList.Fields.CallType, True)
+                    callRecordFNDurb = tblCallRecordList.Fn(CallRecordList.Fields.Call_Type, True)
                 End If
 
                 'Look for Special Call Types
@@ -117,7 +117,7 @@ Partial Class BillExecution
                     If callTableViewName = CallRecord.ObjectDefinition.TableName Then
                         .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), " <> ", calltype)
                     Else
-                        .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.CallType), " <> ", calltype)
+                        .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.Call_Type), " <> ", calltype)
                     End If
                 Next
 

@@ -1,5 +1,6 @@
 Option Strict On
 Option Explicit On
+Imports System.Drawing
 
 Imports System.Collections.Generic
 Imports System.Linq

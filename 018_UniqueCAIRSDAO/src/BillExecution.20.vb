@@ -288,7 +288,7 @@ Friend Partial Class BillExecution
                     ' Column names come from these enum member names through ToString, so
                     ' renaming the members changes the SQL.
                     Dim workOrderMainCols As Schema.WorkOrderMain.Fields = Schema.WorkOrderMain.Fields.WorkOrderAssignedDate
-                    Dim workOrderMainFKCol As Schema.WorkOrderMain.Fields = Schema.WorkOrderMain.Fields.BillingAccountFK
+                    Dim workOrderMainFKCol As Schema.WorkOrderMain.Fields = Schema.WorkOrderMain.Fields.AccountGUID
 
                     sql.AddRawSQLText("SELECT TOP 1 ")
                     sql.AddRawSQLText(workOrderMainCols.ToString)

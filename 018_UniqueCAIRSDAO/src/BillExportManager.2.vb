@@ -124,11 +124,11 @@ Partial Friend Class BillExecution
                         ' These five sums follow the column order of the field list: NR recurring,
                         ' NR call, mission one-time, mission recurring, mission call. Reordering
                         ' the fields means reordering these calls.
-                        totalrow.AddValue(lstResultsTotalNRCCallCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
-                        totalrow.AddValue(lstResultTotalMissionCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
-                        totalrow.AddValue(lstResultTotalOneTimeCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
-                        totalrow.AddValue(lstResultTotalRecurCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
-                        totalrow.AddValue(lstResultsTotalCallCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
+                        totalrow.AddValue(lstResultsTotalNRCCallCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
+                        totalrow.AddValue(lstResultTotalMissionCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
+                        totalrow.AddValue(lstResultTotalOneTimeCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
+                        totalrow.AddValue(lstResultTotalRecurCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
+                        totalrow.AddValue(lstResultsTotalCallCostValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
 
                         ' The merge comes after the subtotal row is built. Moving it earlier would
                         ' put every charge into the list passed for the first subtotal. For
@@ -177,7 +177,7 @@ Partial Friend Class BillExecution
                 Else
                     lstsecond.Add(dec)
                 End If
-                wsRow.AddValue(dec.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
+                wsRow.AddValue(dec.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
 
 
             End If
@@ -307,18 +307,18 @@ Partial Friend Class BillExecution
                                     Case "Non-Reimbursable Charge"
                                         Dim value As Decimal = reader.GetDecimal(kvp.Value)
                                         lstTotalCostValues.Add(value)
-                                        workSheetRow.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
+                                        workSheetRow.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                                     ' Non-reimbursable and reimbursable charges share
                                     ' lstTotalCostValues; mission-funded charges are kept apart
                                     ' for their own subtotal.
                                     Case "Reimbursable Charge", "Charge"
                                         Dim value As Decimal = reader.GetDecimal(kvp.Value)
                                         lstTotalCostValues.Add(value)
-                                        workSheetRow.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
+                                        workSheetRow.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                                     Case "Mission Funded Charge"
                                         Dim value As Decimal = reader.GetDecimal(kvp.Value)
                                         lstTotalCostOneTimeValues.Add(value)
-                                        workSheetRow.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
+                                        workSheetRow.AddValue(value.ToString, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
                                     ' The key is compared against the name fn.Fn returns for the
                                     ' refresh date. The date must be non-NULL, and it is written
                                     ' as a short date string in the current culture.
@@ -334,7 +334,7 @@ Partial Friend Class BillExecution
                         Dim totalrow As Utilities.XLSX.Workbook.Worksheet.Row = AddTotalRowFromListToXLSX(worksheet, lstTotalCostValues, TotalType.Cost, , 1)
                         ' The mission-funded subtotal is placed after the
                         ' non-reimbursable/reimbursable subtotal in the same row.
-                        totalrow.AddValue(lstTotalCostOneTimeValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.DollarNumber)
+                        totalrow.AddValue(lstTotalCostOneTimeValues.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
 
                         ' The merge happens only after the subtotal row exists, so the grand total
                         ' covers all three charge kinds while the subtotal covers only the first

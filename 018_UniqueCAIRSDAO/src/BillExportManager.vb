@@ -306,12 +306,12 @@ Partial Class BillExecution
 
                                 ' custom text replace
                                 If item.Key = mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill) AndAlso accountType = Schema.BillingAccount.Account_Type.Mission Then
-                                    myRow.AddValue("Funding", RowValue.CellStyles.BoldHeader)
+                                    myRow.AddValue("Funding", RowValue.CellStyles.Header)
 
                                 ElseIf item.Key = mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward) AndAlso accountType = Schema.BillingAccount.Account_Type.Mission Then
-                                    myRow.AddValue("Reimbursable Previous Balance", RowValue.CellStyles.BoldHeader)
+                                    myRow.AddValue("Reimbursable Previous Balance", RowValue.CellStyles.Header)
                                 Else
-                                    myRow.AddValue(ReplaceUnderScoresInHeaders(item.Key), RowValue.CellStyles.BoldHeader)
+                                    myRow.AddValue(ReplaceUnderScoresInHeaders(item.Key), RowValue.CellStyles.Header)
                                 End If
 
                                 Select Case item.Key
@@ -320,7 +320,7 @@ Partial Class BillExecution
                                     ' character for character. A renamed alias silently drops
                                     ' to Case Else and loses the dollar style.
                                     Case mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill), "Non-Reimbursable One-Time Charge", "Non-Reimbursable Recurring Charge", "Non-Reimbursable Call Charge", mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxVendorCredits), mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward), "Reimbursable One-Time Charge", "Reimbursable Recurring Charge", "Reimbursable Call Charge", "Mission Funded One-Time Charge", "Mission Funded Recurring Charge", "Mission Funded Call Charge", "One-Time Charge", "Recurring Charge", "Call Charge", mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Excise), mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Fee), mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Tax), PortalRunningBalance.Fields.TotalStatementBalance.ToString
-                                        myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.BoldDollarSign)
+                                        myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.CurrencySummary)
 
                                     Case Else
                                         myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.BoldNormal)

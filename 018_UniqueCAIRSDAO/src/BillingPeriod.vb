@@ -145,7 +145,7 @@ Public Class BillingPeriod
     Friend Overloads Shared Sub AddFiscalYearDTOListToModel(p_modelState As ModelState)
         Dim argsBase = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists
         argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(CAIRS.Common.Schema.BillingFiscalYear.Fields.Fiscal_Year_Start_Date.ToString(),
-                                                                                          Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.DESC))
+                                                                                          Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Descending))
         Using c As New Unique.CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of Table.BillingFiscalYear.DTOBasic)(argsBase)
             Dim fyList = c.LoadAll
             p_modelState.HashTable("BillingFiscalYear") = fyList

@@ -30,16 +30,16 @@ Public Class WorkCenter
         daoSettings.PrimarySortField = Schema.WorkCenter.Fields.Name.ToString
         daoSettings.SourceSchema = New Schema.WorkCenter
         With daoSettings.Actions
-            .SelectKey = ActionKey.WorkCenter.SELECT.Key
-            .InsertBeginKey = ActionKey.WorkCenter.INSERT_BEGIN.Key
-            .InsertKey = ActionKey.WorkCenter.INSERT.Key
-            .DeleteKey = ActionKey.WorkCenter.DELETE.Key
-            .UpdateKey = ActionKey.WorkCenter.UPDATE.Key
-            .ListKey = ActionKey.WorkCenter.LIST.Key
+            .SelectKey = Common.Actions.WorkCenter.Select
+            .InsertBeginKey = Common.Actions.WorkCenter.InsertBegin
+            .InsertKey = Common.Actions.WorkCenter.Insert
+            .DeleteKey = Common.Actions.WorkCenter.Delete
+            .UpdateKey = Common.Actions.WorkCenter.Update
+            .ListKey = Common.Actions.WorkCenter.List
         End With
         With daoSettings.Displays
-            .InsertUpdate = DisplayKey.WorkCenter.InsertUpdate.Key
-            .List = DisplayKey.WorkCenter.List.Key
+            .InsertUpdate = Common.Display.Keys.WorkCenter.InsertUpdate
+            .List = Common.Display.Keys.WorkCenter.List
         End With
         Return daoSettings
     End Function
@@ -324,7 +324,7 @@ Public Class WorkCenter
             ' DAO function for all users in the profile
             Dim lstUserProfiles = LoadUserListByDTOType(Of DTOUserList)(cnx, workCenterGuid, siteGuid, New User)
             ' Both queries share one connection manager with no transaction.
-            Dim lstCertHolders = LoadUserListByDTOType(Of DTOCertList)(cnx, workCenterGuid, siteGuid, New UserCertificate)
+            Dim lstCertHolders = LoadUserListByDTOType(Of DTOCertList)(cnx, workCenterGuid, siteGuid, New Schema.UserCertificate)
 
             Dim lstCombined = ModelUserDisplay.Combine(lstUserProfiles, lstCertHolders)
             ' ToList forces the sort to run inside the Using block, before the connection
@@ -358,14 +358,14 @@ Public Class WorkFlowCustomField
     End Sub
 
     Private Shared Function Settings() As DAOBaseHelper
-        Dim daoSettings As New DAOBaseHelper(New Actions.WorkFlowCustomField())
+        Dim daoSettings As New DAOBaseHelper(New Actions.WorkFlowCustomField(), "Work Flow Custom Field")
         daoSettings.SourceSchema = New Schema.WorkFlowCustomField
         ' Custom fields are listed by field type, then by sequence within each type.
         daoSettings.PrimarySortField = Schema.WorkFlowCustomField.Fields.FieldType.ToString
         daoSettings.SecondarySortField = Schema.WorkFlowCustomField.Fields.Sequence.ToString
         With daoSettings.Displays
-            .InsertUpdate = DisplayKey.WorkFlowCustomField.InsertUpdate.Key
-            .List = DisplayKey.WorkFlowCustomField.List.Key
+            .InsertUpdate = Common.Display.Keys.WorkFlowCustomField.InsertUpdate
+            .List = Common.Display.Keys.WorkFlowCustomField.List
         End With
         Return daoSettings
     End Function

@@ -61,7 +61,7 @@ Public Class CESMonitor
     Protected Overrides Sub DoUpdate(ByVal p_modelState As Utilities.ModelState)
         Dim monitorSchema As New Schema.CESMonitor
         Dim machineName As String = GetMachineName()
-        Dim criteria As New Utilities.Search.Item(monitorSchema.Fn(Schema.CESMonitor.Fields.MachineName), "=", machineName, DbType.String)
+        Dim criteria As New Utilities.Search.Item(monitorSchema.Fn(Schema.CESMonitor.Fields.Computer_Name), "=", machineName, DbType.String)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(monitorSchema.TableName, criteria)
         Dim lastModified As Date = CDate(p_modelState.HashTable(monitorSchema.Fn(Schema.CESMonitor.Fields.Last_Check_In_Date)))
 
@@ -70,7 +70,7 @@ Public Class CESMonitor
             dr = dt.NewRow
             dr(monitorSchema.Fn(Schema.CESMonitor.Fields.GUID)) = Guid.NewGuid
             dr(monitorSchema.Fn(Schema.CESMonitor.Fields.Last_Check_In_Date)) = lastModified
-            dr(monitorSchema.Fn(Schema.CESMonitor.Fields.MachineName)) = machineName
+            dr(monitorSchema.Fn(Schema.CESMonitor.Fields.Computer_Name)) = machineName
             dt.Rows.Add(dr)
         Else
             dr = dt.Rows(0)
@@ -78,8 +78,8 @@ Public Class CESMonitor
         End If
         ' The IP list and version are refreshed on both paths, so the row always reflects the
         ' build that sent the signal.
-        dr(monitorSchema.Fn(Schema.CESMonitor.Fields.IPAddresses)) = GetAllIPAddresses()
-        dr(monitorSchema.Fn(Schema.CESMonitor.Fields.AssemblyVersion)) = CAIRS.Common.Schema.Version.VersionNumber
+        dr(monitorSchema.Fn(Schema.CESMonitor.Fields.Additional_Information)) = GetAllIPAddresses()
+        dr(monitorSchema.Fn(Schema.CESMonitor.Fields.CES_Version)) = CAIRS.Common.Schema.Version.VersionNumber
 
         MyBase.DoUpdateWithoutDisplay(dt)
 

@@ -136,7 +136,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 	Private Function BuildDropDownSearchGroup(ByVal switchGUID As Guid) As Search.Group
 		Dim dl As New Schema.DirectoryLine
 		Dim sgDirectoryLine As New Search.Group()
-		Dim siAmbiguousField As New Search.Item(Schema.CallPickUpGroup.Fields.SwitchGUID.ToString(), Search.Operator.EqualTo, switchGUID, DbType.Guid, dl.TableName)
+		Dim siAmbiguousField As New Search.Item(Schema.CallPickUpGroup.Fields.SwitchGUID.ToString(), Search.Operative.Equal, switchGUID, DbType.Guid, dl.TableName)
 		sgDirectoryLine.Items.Add(siAmbiguousField)
 		Return sgDirectoryLine
 	End Function

@@ -515,7 +515,7 @@ Public Class CallRecord
         Dim schCallRecord As New Schema.CallRecord
 
         Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Date, Schema.View.CallRecordList.Fields).ToString
-        Dim TypeFldName As String = CType(Schema.View.CallRecordList.Fields.Type, Schema.View.CallRecordList.Fields).ToString
+        Dim TypeFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Type, Schema.View.CallRecordList.Fields).ToString
 
         Dim helper As New DAOHelper
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
@@ -574,7 +574,7 @@ Public Class CallRecord
         Dim helper As New DAOHelper
         Dim bldr As New DAOHelper.DAOCommandBuilder(helper)
         Dim cmd As DbCommand
-        Dim TypeFldName As String = CType(Schema.View.CallRecordList.Fields.Type, Schema.View.CallRecordList.Fields).ToString
+        Dim TypeFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Type, Schema.View.CallRecordList.Fields).ToString
         Dim calldateFldName As String = CType(Schema.View.CallRecordList.Fields.Call_Date, Schema.View.CallRecordList.Fields).ToString
         Dim isParent As Boolean = CBool(p_modelState.HashTable("IsParent"))
         Dim whereClause As String = CStr(p_modelState.HashTable("WhereClause"))
@@ -745,14 +745,14 @@ Public Class CallRecord
         bldr.AddRawSQLText("Select * ")
         bldr.AddRawSQLText(" FROM " & schSysSett.TableName)
         bldr.AddRawSQLText(" WHERE ")
-        bldr.AddSQLExpression(schSysSett.Fn(Schema.SystemSettings.Fields.Name), "=", "Archive_Bulk_Size", DbType.String)
+        bldr.AddSQLExpression(schSysSett.Fn(Schema.SystemSettings.Fields.Setting_Name), "=", "Archive_Bulk_Size", DbType.String)
         Dim cmd As DbCommand = bldr.BuildDbCommand
 
         Dim ds As DataSet = New DataSet
         ds = helper.DB.ExecuteDataSet(cmd)
 
         If ds.Tables(0).Rows.Count > 0 Then
-            Return CInt(ds.Tables(0).Rows(0)(schSysSett.Fn(Schema.SystemSettings.Fields.Value)))
+            Return CInt(ds.Tables(0).Rows(0)(schSysSett.Fn(Schema.SystemSettings.Fields.Setting_Value)))
         End If
         Return 10000 ' default value, if record not found
     End Function

@@ -240,12 +240,12 @@ Public Class Circuit : Inherits DAOBase
         Dim vW_CircuitList As New Common.Schema.View.CircuitList
         Dim daoH As New DAOHelper
         Dim daoCB As New DAOHelper.DAOCommandBuilder(daoH)
-        Dim userGuid As Guid = Guid.Empty
-        Dim tcoGuid As Guid = Guid.Empty
-        Dim supervisingManagerGuid As Guid = Guid.Empty
-        Dim siteGuid As Guid = Guid.Empty
-        Dim orgGuid As Guid = Guid.Empty
-        Dim buildingGuid As Guid = Guid.Empty
+        Dim userGuid As Guid = System.Guid.Empty
+        Dim tcoGuid As Guid = System.Guid.Empty
+        Dim supervisingManagerGuid As Guid = System.Guid.Empty
+        Dim siteGuid As Guid = System.Guid.Empty
+        Dim orgGuid As Guid = System.Guid.Empty
+        Dim buildingGuid As Guid = System.Guid.Empty
         Dim bySpecialManagerGuid As Boolean
         Dim searchText As String = String.Empty
         Dim searchField As String = String.Empty
@@ -255,7 +255,7 @@ Public Class Circuit : Inherits DAOBase
         Dim group As New Unique.Utilities.Search.Group
         ' A supervising manager's list is limited only by the privilege groups added below.
         If UserPrivileges.SupervisingManagerGUID.HasValue AndAlso _
-        UserPrivileges.SupervisingManagerGUID.Value <> Guid.Empty Then
+        UserPrivileges.SupervisingManagerGUID.Value <> System.Guid.Empty Then
             supervisingManagerGuid = UserPrivileges.SupervisingManagerGUID.Value
             bySpecialManagerGuid = True
 
@@ -282,12 +282,12 @@ Public Class Circuit : Inherits DAOBase
 
             End If
 
-            If UserPrivileges.TCOGUID.HasValue AndAlso UserPrivileges.TCOGUID <> Guid.Empty Then
+            If UserPrivileges.TCOGUID.HasValue AndAlso UserPrivileges.TCOGUID <> System.Guid.Empty Then
                 tcoGuid = UserPrivileges.TCOGUID
 
             End If
 
-            If UserPrivileges.ResourceManagerGUID.HasValue AndAlso UserPrivileges.ResourceManagerGUID <> Guid.Empty Then
+            If UserPrivileges.ResourceManagerGUID.HasValue AndAlso UserPrivileges.ResourceManagerGUID <> System.Guid.Empty Then
                 ' The resource manager GUID is kept in orgGuid. A later OrgGUID key overwrites
                 ' the variable, but only after this value has already been added to the
                 ' ownership clause.

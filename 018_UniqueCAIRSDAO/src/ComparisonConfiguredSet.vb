@@ -1,4 +1,5 @@
 Imports System.Collections.Specialized
+Imports Unique.CAIRS.Common
 
 Partial Public Class SwitchSync
     Partial Public Class ComparisonConfiguredSet

@@ -89,7 +89,7 @@ Public Class DistributedEventServerSideManager
 	End Sub
 
 	Public Sub SessionLogout(sessionGuid As Guid)
-		ReleaseSession(sessionGuid, DistributedEvents.ReturnType.Logout)
+		ReleaseSession(sessionGuid, DistributedEvents.ReturnType.SessionLogout)
 	End Sub
 
 	Public Function GetActiveUsers() As List(Of Guid)
@@ -117,7 +117,7 @@ Public Class DistributedEventServerSideManager
 			End If
 		Next
 		For Each sessionId As Guid In sessionIDsToRemove
-			ReleaseSession(sessionId, DistributedEvents.ReturnType.Timeout)
+			ReleaseSession(sessionId, DistributedEvents.ReturnType.HealthCheck)
 		Next
 	End Sub
 
@@ -239,7 +239,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.Session,
+				.EventType = Unique.Utilities.DistributedEvents.EventType.SessionNotificationEvent,
 				.GuidArg = sessionGuid
 			}
 		})
@@ -250,7 +250,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.User,
+				.EventType = Unique.Utilities.DistributedEvents.EventType.UserNotificationEvent,
 				.GuidArg = userGuid
 			}
 		})
@@ -261,7 +261,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.Profile,
+				.EventType = Unique.Utilities.DistributedEvents.EventType.ProfileNotificationEvent,
 				.GuidArg = profileGuid
 			}
 		})
@@ -272,7 +272,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.Admin
+				.EventType = Unique.Utilities.DistributedEvents.EventType.AdminNotificationEvent
 			}
 		})
 	End Sub
@@ -282,7 +282,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.SessionBroadcast,
+				.EventType = Unique.Utilities.DistributedEvents.EventType.SessionBroadcastEvent,
 				.GuidArg = sessionGuid
 			}
 		})
@@ -293,7 +293,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.SystemBroadcast
+				.EventType = Unique.Utilities.DistributedEvents.EventType.SystemBroadcastEvent
 			}
 		})
 	End Sub
@@ -303,7 +303,7 @@ Public Class DistributedEventServerSideManager
 		.EventArgs = New DistributedEventRoutingArgs With {
 				.sender = sender,
 				.e = e,
-				.EventType = Unique.Utilities.DistributedEvents.EventType.UserBroadcast,
+				.EventType = Unique.Utilities.DistributedEvents.EventType.UserBroadcastEvent,
 				.GuidArg = userGuid
 			}
 		})
@@ -360,7 +360,7 @@ Public Class DistributedEventServerSideManager
 				Next
 				' Every session that received something is pulsed and dropped from
 				' SessionEventStateLookup. It has to call WaitForEvent again to be re-registered.
-				DoWakeUp(affectedSessionSet, DistributedEvents.ReturnType.NotAuthorised)
+				DoWakeUp(affectedSessionSet, DistributedEvents.ReturnType.EventResponse)
 				' Clean up the event queue
 				SyncLock EventQueue
 					' Trims the queue down to the newest two buckets. A VB For evaluates its bound
@@ -377,22 +377,22 @@ Public Class DistributedEventServerSideManager
 
 	Private Sub DoProcessEventQueueItem(evtItm As DistributedEventQueueItem, ByRef affectedSessionSet As HashSet(Of Guid))
 		Select Case evtItm.EventArgs.EventType
-			Case Unique.Utilities.DistributedEvents.EventType.Session
+			Case Unique.Utilities.DistributedEvents.EventType.SessionNotificationEvent
 				DoAddEventToSessionModelState(evtItm, affectedSessionSet, evtItm.EventArgs.GuidArg)
-			Case Unique.Utilities.DistributedEvents.EventType.User
+			Case Unique.Utilities.DistributedEvents.EventType.UserNotificationEvent
 				DoAddEventToCollection(UserSessionLookup, evtItm.EventArgs.GuidArg, evtItm, affectedSessionSet)
-			Case Unique.Utilities.DistributedEvents.EventType.Profile
+			Case Unique.Utilities.DistributedEvents.EventType.ProfileNotificationEvent
 				DoAddEventToCollection(ProfileSessionLookup, evtItm.EventArgs.GuidArg, evtItm, affectedSessionSet)
-			Case Unique.Utilities.DistributedEvents.EventType.Admin
+			Case Unique.Utilities.DistributedEvents.EventType.AdminNotificationEvent
 				DoAddEventToCollection(AdminSessionLookup, evtItm, affectedSessionSet)
-			Case Unique.Utilities.DistributedEvents.EventType.SessionBroadcast
+			Case Unique.Utilities.DistributedEvents.EventType.SessionBroadcastEvent
 				' The session that raised the broadcast is excluded.
 				DoAddEventToCollection(SessionEventStateLookup.Keys.Where(Function(x) x <> evtItm.EventArgs.GuidArg), evtItm, affectedSessionSet)
-			Case Unique.Utilities.DistributedEvents.EventType.UserBroadcast
+			Case Unique.Utilities.DistributedEvents.EventType.UserBroadcastEvent
 				' Every session of the originating user is excluded, not just the one that raised
 				' the broadcast.
 				DoAddEventToCollection(UserSessionLookup.Where(Function(x) x.Key <> evtItm.EventArgs.GuidArg).SelectMany(Function(x) x.Value), evtItm, affectedSessionSet)
-			Case Unique.Utilities.DistributedEvents.EventType.SystemBroadcast
+			Case Unique.Utilities.DistributedEvents.EventType.SystemBroadcastEvent
 				DoAddEventToCollection(SessionEventStateLookup.Keys, evtItm, affectedSessionSet)
 		End Select
 	End Sub

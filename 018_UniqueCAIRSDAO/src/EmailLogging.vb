@@ -72,9 +72,9 @@ Public Class EmailLogging
             ' SQL is added.
             Cmd.Reset()
 
-            Cmd.AddRawSQLText("DELETE FROM " & Common.Schema.EmailLogging.TableName)
+            Cmd.AddRawSQLText("DELETE FROM " & EmailLogging.TableName)
             Cmd.AddRawSQLText(" WHERE ")
-            Cmd.AddSQLExpression(Common.Schema.EmailLogging.Fn(CAIRS.Common.Schema.EmailLogging.Fields.GUID), "=", rowGUID, DbType.Guid)
+            Cmd.AddSQLExpression(EmailLogging.Fn(CAIRS.Common.Schema.EmailLogging.Fields.GUID), "=", rowGUID, DbType.Guid)
 
             Try
                 DOH.DB.ExecuteNonQuery(Cmd.BuildDbCommand(True))
@@ -138,8 +138,8 @@ Public Class EmailLogging
             If emailAttachmentData Is Nothing = False AndAlso emailAttachmentData.Tables(0).Rows.Count >= 0 Then
                 For Each attachmentRow As DataRow In emailAttachmentData.Tables(0).Rows
                     ' Attachment rows with no data are skipped rather than sent as empty files.
-                    If attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentData.ToString) Is DBNull.Value = False Then
-                        Dim attachmentData As Byte() = CType(attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentData.ToString), Byte())
+                    If attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentBytes.ToString) Is DBNull.Value = False Then
+                        Dim attachmentData As Byte() = CType(attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentBytes.ToString), Byte())
                         Dim attachmentName As String = Utilities.StringManip.ObjectToString(attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.File_Name.ToString))
                         newEmail.AddAttachment(New EmailSend.EmailAttachmentHelper(attachmentData, attachmentName))
                     End If
@@ -149,9 +149,9 @@ Public Class EmailLogging
             newEmail.LOG_FAILURE = False
             ' The send status column records only whether this resend succeeded or failed.
             If newEmail.SendEmail Then
-                .Rows(0)(emailLoggingFieldName) = CAIRS.Common.Schema.EmailLogging.Email_Resend_Status.SuccessfulResend
+                .Rows(0)(emailLoggingFieldName) = Global.Unique.DTO.Table.EmailLogging.EmailResendStatus.Resend_Successful
             Else
-                .Rows(0)(emailLoggingFieldName) = CAIRS.Common.Schema.EmailLogging.Email_Resend_Status.FailedResend
+                .Rows(0)(emailLoggingFieldName) = Global.Unique.DTO.Table.EmailLogging.EmailResendStatus.Resend_Failed
             End If
 
             ' The To address is replaced with the addresses that failed, so the stored To address

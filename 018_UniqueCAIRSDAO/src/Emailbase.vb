@@ -13,7 +13,7 @@ Public Class EmailBase
         EmailManager.SendEmail(message)
     End Sub
 
-    Friend Overloads Shared Function FormatSubject(ByVal subjectText As String, ByVal emailDto As WorkOrder) As String
+    Friend Overloads Shared Function FormatSubject(ByVal subjectText As String, ByVal emailDto As EmailDto.WorkOrder) As String
         ' subjectText becomes part of the format string, so any { or } in it must be doubled,
         ' or String.Format throws a FormatException. For example, order 123 with "Closed"
         ' gives "#123 Closed".
@@ -29,14 +29,14 @@ Public Class EmailBase
         WorkNote.AddWorkNote(workOrderGuid, mailMessage)
     End Sub
 
-    Friend Shared Function GetWorkOrderAppUrl(ByVal workOrder As WorkOrder) As String
+    Friend Shared Function GetWorkOrderAppUrl(ByVal workOrder As EmailDto.WorkOrder) As String
         ' The setting is read again on every call.
         Dim hostName As String = CStr(SystemSettings.GetSystemSetting("Cairs_LORVEBEX_Domain"))
         Dim config As LORVEBEXDomainSetting = New LORVEBEXDomainSetting(hostName)
         Return config.GetWorkOrderAppUrl(workOrder.id.OrderNumber)
     End Function
 
-    Friend Shared Function GetWorkOrderWebUrl(ByVal workOrder As WorkOrder) As String
+    Friend Shared Function GetWorkOrderWebUrl(ByVal workOrder As EmailDto.WorkOrder) As String
 
         ' Returns an empty string when WorkPackage is Nothing or when reading it throws, so
         ' callers get no link text rather than an exception.

@@ -73,9 +73,9 @@ Public Class GlobalCustomReport
         ' Only External_Integration lists also load the integration set, using the record
         ' table name passed in the model state.
         If categoryforreportslist = SysMeta.Def.SystemMetadataCategory.External_Integration Then
-            externalIntegrationRecordTableName = Utilities.StringManip.ObjectToString(p_modelState.HashTable(Cairs.SystemSetting.ExternalIntegration.ExternalIntegrationDTOConfig.CustomReportExternalIntegrationRecordTableNameKey))
+            externalIntegrationRecordTableName = Utilities.StringManip.ObjectToString(p_modelState.HashTable(Framework.SystemSetting.ExternalIntegration.ExternalIntegrationDTOConfig.CustomReportExternalIntegrationRecordTableNameKey))
             set_record = SysMeta.Report.ExternalIntegrationSet.Load(parentforreportslist, externalIntegrationRecordTableName)
-            p_modelState.HashTable(Cairs.SystemSetting.ExternalIntegration.ExternalIntegrationDTOConfig.CustomReportExternalIntegrationModelKey) = set_record
+            p_modelState.HashTable(Framework.SystemSetting.ExternalIntegration.ExternalIntegrationDTOConfig.CustomReportExternalIntegrationModelKey) = set_record
         End If
     End Sub
 

@@ -2170,7 +2170,7 @@ Public Class Maintenance
                             Dim rowRes As DataRow = dtRes.Rows(0)
                             Dim schAssignmentList As New Common.Schema.View.AssignmentList
 
-                            Dim orderNumberReserved As String = CStr(rowRes(schAssignmentList.Fn(View.AssignmentList.Fields.Order_Number)))
+                            Dim orderNumberReserved As String = CStr(rowRes(schAssignmentList.Fn(View.AssignmentList.Fields.Item_Type)))
                             Dim siteNameReserved As String = CStr(rowRes(schAssignmentList.Fn(View.AssignmentList.Fields.Item_Number_or_Name)))
                             p_modelState.HashTable("ErrorMsg") = MethName & " already reserved by " & actualUser.UserName & " on " & orderNumberReserved & ", " & siteNameReserved & "."
                         Else

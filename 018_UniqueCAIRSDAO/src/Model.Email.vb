@@ -181,28 +181,28 @@ Public Class EmailWorkOrder
 
         ' An integer outside the enum converts to its digits as text and matches no case below,
         ' leaving the note empty.
-        Dim newStatusString As String = CType(newStatus, Common.Schema.WorkOrderMain.CurrentStatus).ToString
+        Dim newStatusString As String = CType(newStatus, Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus).ToString
         Dim noteEntryTxt As String = ""
         Select Case newStatusString
 
-            Case Common.Schema.WorkOrderMain.CurrentStatus.Cancelled.ToString
+            Case Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.Cancelled.ToString
                 noteEntryTxt = dto.GetWorkOrderActivityNote("cancelled")
 
-            Case Common.Schema.WorkOrderMain.CurrentStatus.Hold.ToString
+            Case Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.OnHold.ToString
                 noteEntryTxt = dto.GetWorkOrderActivityNote("hold")
 
         End Select
 
         ' These checks run after the Select and override its note. Open coming from Hold uses the
         ' "removed" activity note.
-        If newStatus = Common.Schema.WorkOrderMain.CurrentStatus.Open And dto.id.CurrentStatus = Common.Schema.WorkOrderMain.CurrentStatus.Hold Then
+        If newStatus = Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open And dto.id.CurrentStatus = Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.OnHold Then
             noteEntryTxt = dto.GetWorkOrderActivityNote("removed")
         End If
-        If newStatus = Common.Schema.WorkOrderMain.CurrentStatus.Open And dto.id.CurrentStatus = Common.Schema.WorkOrderMain.CurrentStatus.Cancelled Then
+        If newStatus = Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open And dto.id.CurrentStatus = Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.Cancelled Then
             noteEntryTxt = "The work order has been reopened"
         End If
         ' Checked last, so Complete always gets this text whatever the previous status was.
-        If newStatus = Common.Schema.WorkOrderMain.CurrentStatus.Complete Then
+        If newStatus = Global.Unique.DTO.Table.WorkOrderMain.CurrentStatus.Complete Then
             noteEntryTxt = "The work order has been closed"
         End If
 

@@ -51,7 +51,7 @@ Public Class SecurityMonitor
         Dim table As DataTable = resultSet.Tables(0)
         ' Must follow MyBase.DoList, which fills "DataSet"; the first table's last-accessed
         ' column is then shown as a date.
-        Common.Display.Properties.ColumnDataFormat(table.Columns(schema.fn_AccessedStatus(False))) = DataFormat.DateOnly
+        Common.Display.Properties.ColumnDataFormat(table.Columns(schema.Fn(Common.Schema.SecurityMonitor.Fields.Heartbeat))) = DataFormat.DateOnly
     End Sub
     Protected Overrides Sub DoDelete(ByVal p_ModelState As Unique.Utilities.ModelState)
         MyBase.DoDelete(p_ModelState)
@@ -65,7 +65,7 @@ Public Class SecurityMonitor
         Dim schema As New Common.Schema.SecurityMonitor
         Dim privs As Common.Privileges = CType(p_ModelState.HashTable("Privileges"), Common.Privileges)
         Dim existingGuid As Guid = privs.SecurityMonitorGUID
-        Dim searchItem As New Unique.Utilities.Search.Item(schema.fn_GUID(False), comparator.equals, existingGuid, DbType.Guid, "", SimpleSqlFunctionType.none)
+        Dim searchItem As New Unique.Utilities.Search.Item(schema.Fn(Common.Schema.SecurityMonitor.Fields.GUID), "=", existingGuid, DbType.Guid, "", SimpleSqlFunctionType.none)
         Dim existingTable As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem, True)
         For Each row As DataRow In existingTable.Rows
             row.Delete()
@@ -80,7 +80,7 @@ Public Class SecurityMonitor
         Using progress As New ServiceLogHelper(p_modelState)
             Dim totalMonitorIndicators As Integer = DeleteLoggedOutUserMonitorIndicators(progress)
             Dim totalEditIndicators As Integer = DeleteLoggedOutEditIndicators(progress)
-            progress.UpdateMessage(String.Format("Removed {0} logged out user {1} and {2} logged out user edit indicator {3}.", totalMonitorIndicators, "record".MakePluralIfNeeded(totalMonitorIndicators), totalEditIndicators, "record".MakePluralIfNeeded(totalEditIndicators)), Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard, True)
+            progress.UpdateMessage(String.Format("Removed {0} logged out user {1} and {2} logged out user edit indicator {3}.", totalMonitorIndicators, StringManip.MakePluralIfNeeded("record", totalMonitorIndicators), totalEditIndicators, StringManip.MakePluralIfNeeded("record", totalEditIndicators)), Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Standard, True)
         End Using
     End Sub
     Private Function DeleteLoggedOutUserMonitorIndicators(ByVal progress As ServiceLogHelper) As Integer
@@ -91,8 +91,8 @@ Public Class SecurityMonitor
         Dim deletedCount As Integer = 0
         For Each row As DataRow In table.Rows
             DbPause.CheckPauseOrShutdown()
-            lastAccessed = IsItDBNull.GetDate(row(schema.fn_AccessedStatus(False)))
-            currentAccessed = IsItDBNull.GetDate(row(schema.fn_CurrentLogin(False)))
+            lastAccessed = IsItDBNull.GetDate(row(schema.Fn(Common.Schema.SecurityMonitor.Fields.Heartbeat)))
+            currentAccessed = IsItDBNull.GetDate(row(schema.Fn(Common.Schema.SecurityMonitor.Fields.HeartbeatVerification)))
             ' CurrentLogin holds the last-accessed time seen on the previous run. If it still
             ' matches, the session has been idle since then. With the default timeout of 10, a
             ' match at 09:00 is deleted once the run is after 09:10.
@@ -103,7 +103,7 @@ Public Class SecurityMonitor
                     deletedCount += 1
                 End If
             ElseIf currentAccessed = DateTime.MinValue OrElse currentAccessed <> lastAccessed Then
-                row(schema.fn_CurrentLogin(False)) = lastAccessed
+                row(schema.Fn(Common.Schema.SecurityMonitor.Fields.HeartbeatVerification)) = lastAccessed
             End If
         Next
         ' One update saves both the deleted rows and the refreshed snapshots.

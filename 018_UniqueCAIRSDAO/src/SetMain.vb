@@ -228,7 +228,7 @@ Public Class SetMain
     End Sub
 
     Public Sub DoListByOwnership(ByVal p_modelState As Utilities.ModelState)
-        DoListByOwnership_Execute(p_modelState, Schema.View.SetDeviceByOwner.Fields.DeviceNumberGUID)
+        DoListByOwnership_Execute(p_modelState, Schema.View.SetDeviceByOwner.Fields.SubscriberGUID)
     End Sub
     ''' <summary>
     ''' Replaces the instance's privileges before listing, and the change lasts for later calls
@@ -245,10 +245,10 @@ Public Class SetMain
     ''' </summary>
     Private Sub DoListByOwnership_Execute(ByVal p_modelState As Utilities.ModelState, ByVal primarySearchField As Schema.View.SetDeviceByOwner.Fields)
         Dim searchGroup As New Group(SearchOperator.Or)
-        Dim fieldDeviceTypeGUID As String = Schema.View.SetDeviceByOwner.Fields.DeviceTypeGUID.ToString
+        Dim fieldDeviceTypeGUID As String = Schema.View.SetDeviceByOwner.Fields.TCOGuid.ToString
         Dim fieldSiteGUID As String = Schema.View.SetDeviceByOwner.Fields.SiteGUID.ToString
-        Dim fieldDeviceNumberGUID As String = Schema.View.SetDeviceByOwner.Fields.DeviceNumberGUID.ToString
-        Dim fieldGroupGUID As String = Schema.View.SetDeviceByOwner.Fields.GroupGUID.ToString
+        Dim fieldDeviceNumberGUID As String = Schema.View.SetDeviceByOwner.Fields.SubscriberGUID.ToString
+        Dim fieldGroupGUID As String = Schema.View.SetDeviceByOwner.Fields.OrganizationGUID.ToString
 
         DoListByOwnership_AddSearchCriteria(p_modelState, searchGroup, fieldDeviceTypeGUID, primarySearchField.ToString)
         DoListByOwnership_AddSearchCriteria(p_modelState, searchGroup, fieldSiteGUID, primarySearchField.ToString)
@@ -259,7 +259,7 @@ Public Class SetMain
             Throw New Exception("No criteria specified.  Failed to load set device list.")
         End If
         Dim order As String
-        order = "ORDER BY " + Schema.View.SetDeviceByOwner.Fields.Device.ToString
+        order = "ORDER BY " + Schema.View.SetDeviceByOwner.Fields.Directory_Number.ToString
         Me.DoList(p_modelState, searchGroup, "Assignment.ListSetDeviceByOwner", order, Nothing)
     End Sub
     Private Sub DoListByOwnership_AddSearchCriteria(ByVal p_modelState As Utilities.ModelState, ByVal searchGroup As Search.Group, ByVal fieldName As String, ByVal primarySearchField As String)
@@ -870,7 +870,7 @@ Public Class SetMain
         Dim build As DAOHelper.DAOCommandBuilder
         build = New DAOHelper.DAOCommandBuilder(dbHelper)
         Dim setMainToDirLine As New Schema.View.SetMainToDirectoryLine
-        build.AddRawSQLText("SELECT " + setMainToDirLine.Fn(Schema.View.SetMainToDirectoryLine.Fields.DeviceTypeType, False) + " FROM " + setMainToDirLine.ViewName + " WHERE ")
+        build.AddRawSQLText("SELECT " + setMainToDirLine.Fn(Schema.View.SetMainToDirectoryLine.Fields.Set_Category, False) + " FROM " + setMainToDirLine.ViewName + " WHERE ")
         build.AddSQLExpression(setMainToDirLine.Fn(Schema.View.SetMainToDirectoryLine.Fields.GUID, False), "=", dlGuid, DbType.Guid)
         Dim cmd As DbCommand = build.BuildDbCommand(True)
         Dim id1 As Object = dbHelper.DB.ExecuteScalar(cmd)

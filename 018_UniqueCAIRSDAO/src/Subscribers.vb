@@ -25,7 +25,7 @@ Public Class Subscribers : Inherits DAOBase
         With Settings
             ' The secondary sort on GUID keeps subscribers that share a name in a stable
             ' order.
-            .PrimarySortField = SubscriberMain.Fields.SubscriberName.ToString
+            .PrimarySortField = SubscriberMain.Fields.Last_Name.ToString
             .SecondarySortField = SubscriberMain.Fields.GUID.ToString
             .SourceSchema = New SubscriberMain
             .LoadSchemaRuleSet = True
@@ -191,7 +191,7 @@ Public Class Subscribers : Inherits DAOBase
     ''' were accepted before this call, the two versions match and no email goes out.
     ''' </summary>
     Public Shared Sub TryToSendPortalAccessEmail(model As ModelState, row As DataRow, subGuid As Guid)
-        Const f_PortalAccess = SubscriberBillingAccountView.Fields.Portal_Access
+        Const f_PortalAccess = SubscriberBillingAccountView.Fields.Authorized
         ' Each flag is read through TryBoolean with False as the fallback, so a NULL flag
         ' compares as False.
         Dim originalPortalAccess = ConvHelper.TryBoolean(row(f_PortalAccess.ToString, DataRowVersion.Original), False)
@@ -307,7 +307,7 @@ Public Class Subscribers : Inherits DAOBase
     Protected Overrides Sub DoDelete(ByVal p_ModelState As ModelState)
         Dim mSetMain As New Common.Schema.SetMain
         Dim subGuid As Guid = GuidHelper.ObjectToGuid(p_ModelState.HashTable("GUID"))
-        Dim fSubGuid As New Unique.Utilities.Search.Item(mSetMain.Fn(Common.Schema.SetMain.Fields.Subscriber), Unique.Utilities.Search.ItemOperator.Equals, subGuid)
+        Dim fSubGuid As New Unique.Utilities.Search.SearchItem(mSetMain.Fn(Common.Schema.SetMain.Fields.Subscriber), Unique.Utilities.Search.Operative.Equal, subGuid)
         ' check if the subscriber being deleted is assigned to a Unique.WOGen.Set, if so set is set to NULL
         Dim dt As DataTable = DoSelectWithoutDisplay(mSetMain.TableName, fSubGuid, True)
 
@@ -638,7 +638,7 @@ Public Class Subscribers : Inherits DAOBase
 
         searchGroup.AddItemToSearch(New Item("TCOIdentityGUID", " IS ", System.DBNull.Value, DbType.Guid))
 
-        Dim accountTypeDropdown As New Item("Account_Type", " = ", Unique.DTO.Table.SubscriberMain.AccountType.Subscriber, DbType.Byte)
+        Dim accountTypeDropdown As New Item("Account_Type", " = ", Unique.DTO.Table.SubscriberMain.AccountType.Official, DbType.Byte)
         searchGroup.AddItemToSearch(accountTypeDropdown)
 
         ' user supplied filter for SubscriberDisabled is only applicable to this view.
@@ -676,7 +676,7 @@ Public Class Subscribers : Inherits DAOBase
 
         ' user supplied filter for SubscriberDisabled is only applicable to this view.
         Dim disabledStatus = New Group(SearchOperator.OR)
-        disabledStatus.AddItemToSearch(New Item("Disabled", Operative.Equal, False))
+        disabledStatus.AddItemToSearch(New SearchItem("Disabled", Operative.Equal, False))
         disabledStatus.AddItemToSearch(New Item("Disabled", " IS ", System.DBNull.Value))
         searchGroup.AddGroupToSearch(disabledStatus)
 
@@ -823,9 +823,9 @@ Public Class Subscribers : Inherits DAOBase
         DAOCommandBuilder.AddRawSQLText(" SELECT COUNT(")
         DAOCommandBuilder.AddRawSQLText(tcoSubView.Fn(TCOSubMain.Fields.GUID, True) & ") ")
         DAOCommandBuilder.AddRawSQLText(" FROM " & tcoSubView.ViewName & " WHERE ")
-        DAOCommandBuilder.AddSQLExpression(tcoSubView.Fn(TCOSubMain.Fields.SubBillingAccountGUID, True), _
+        DAOCommandBuilder.AddSQLExpression(tcoSubView.Fn(TCOSubMain.Fields.SubscriberGUID, True), _
                                            "=", _
-                                           tcoSubView.Fn(TCOSubMain.Fields.SubBillingAccountGUID), _
+                                           tcoSubView.Fn(TCOSubMain.Fields.SubscriberGUID), _
                                            subGUID, _
                                            DbType.Guid, _
                                            True)
@@ -869,7 +869,7 @@ Public Class Subscribers : Inherits DAOBase
     ''' </summary>
     Private Function GetSMInfo(ByVal daoHelper As DAOHelper, ByVal subGUID As Guid) As DataSet
         Dim SubscriberMain As New SubscriberMain
-        Dim TCOMain As New TCOMain
+        Dim TCOMain As New Common.Schema.TCOMain
         Dim OrgData As New OrgData
         Dim OrgLevel As New OrgLevel
         Dim OrgTCOAssooc As New Common.Schema.OrgTCOAssoc
@@ -1090,7 +1090,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim grpFilter As New Group(SearchOperator.AND)
         Dim filterFieldName As String = SubscriberBillingAccountView.Fields.Account_Type.ToString()
 
-        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Manager, DbType.Byte))
+        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Unofficial, DbType.Byte))
 
         Me.DoList(p_modelState, grpFilter, "Subscribers.List", Nothing)
     End Sub
@@ -1104,7 +1104,7 @@ Public Class Subscribers : Inherits DAOBase
         ' Manager account type.
         Dim filterFieldName As String = SubscriberUnofficialDetail.Fields.Account_TypeSTR.ToString()
 
-        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Manager, DbType.Byte))
+        grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Unofficial, DbType.Byte))
 
         Me.DoList(p_modelState, grpFilter, "Subscribers.List.ListUnofficialDetail", Nothing)
     End Sub

@@ -178,7 +178,7 @@ Public Class Switch
                         Dim SwitchScript As String = ExecuteScalarByRecord(helper, "SwitchScriptMain", Schema.SwitchScriptMain.Fields.ScriptName.ToString, pkguid, "GUID", False).ToString
                         outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchScript)) = SwitchScript
 
-                        Dim userguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.AddWho)))
+                        Dim userguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.UserGUID)))
                         Dim addWho As String = ExecuteScalarByRecord(helper, "UserLookup", Schema.UserLookup.Fields.User_Name.ToString, userguid, "GUID", False).ToString
                         outputRow.Item(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.AddWho)) = addWho
 
@@ -301,7 +301,7 @@ Public Class Switch
                 newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSettingType.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global
 
                 'Take the default initial value from the setting definition's description
-                newRow.Item(Schema.SwitchGlobalSetting.Fields.Value.ToString) = GetDefaultInitialValue(ssddr.Item(Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
+                newRow.Item(Schema.SwitchGlobalSetting.Fields.Initial_Value.ToString) = GetDefaultInitialValue(ssddr.Item(Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
                 sgsDS.Tables(0).Rows.Add(newRow)
             End If
         Next
@@ -358,7 +358,7 @@ Public Class Switch
 
     Private Sub Do_PickList(ByVal p_modelState As Utilities.ModelState)
         Dim usrDisplay As New DisplayBuilderHelper
-        Dim ds As DataSet = usrDisplay.BuildDisplayDataByUserPrivileges("Switch.List", m_UserPrivs, Nothing, Nothing, Nothing)
+        Dim ds As DataSet = usrDisplay.BuildDisplayDataByUserPrivileges("Switch.List", m_UserPrivs, CType(Nothing, String), Nothing, Nothing)
         p_modelState.HashTable.Item("DataSet") = ds
     End Sub
     Public Function getSwitchesListCommand(ByVal daoHelper As DAOHelper) As DbCommand

@@ -215,7 +215,7 @@ Partial Public Class SwitchSync
             ' CType of a DBNull column to String or Integer throws. One null in these columns
             ' aborts the whole batch before anything is saved.
             l_HuntGroupName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
-            l_LocationNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.LocationNumber)), Integer)
+            l_LocationNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position)), Integer)
             l_DirNumber = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
             l_PortName = CType(l_row(l_SSyncObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Port_Name)), String)
 
@@ -228,7 +228,7 @@ Partial Public Class SwitchSync
 
                 'lets build import log Detail message
                 importLogDetailMsg = SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString & " = " & l_HuntGroupName
-                importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString & " = " & l_LocationNumber
+                importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Position.ToString & " = " & l_LocationNumber
                 importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Directory_Number.ToString & " = " & l_DirNumber
                 importLogDetailMsg &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Port_Name.ToString & " = " & l_PortName
 
@@ -323,7 +323,7 @@ Partial Public Class SwitchSync
 
         ''Setup Default Order
         Dim l_Order As String = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString
-        l_Order &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString
+        l_Order &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Position.ToString
 
         Dim l_DataSet As DataSet
         l_DataSet = db.BuildDisplayDataByUserPrivileges("SwitchSync.List.HUNTGROUPSYNC", m_UserPrivs, _
@@ -354,7 +354,7 @@ Partial Public Class SwitchSync
 
         ''Setup Default Order
         Dim l_Order As String = " ORDER BY " & SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString
-        l_Order &= ", " & SwitchSync_EWSD_HuntGroup.Fields.LocationNumber.ToString
+        l_Order &= ", " & SwitchSync_EWSD_HuntGroup.Fields.Position.ToString
 
         Dim l_DataSet As DataSet
         l_DataSet = db.BuildDisplayDataByUserPrivileges("SwitchSync.List.HUNTGROUPSYNC", m_UserPrivs, _
@@ -470,7 +470,7 @@ Partial Public Class SwitchSync
         l_DirHuntGroupMemberGUID = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.DirHuntGroupGUID)), Guid)
         Dim l_SwitchGUID As Guid = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID)), Guid)
         Dim l_HuntGroupName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
-        Dim l_HuntGroupPos As Integer = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.LocationNumber)), Integer)
+        Dim l_HuntGroupPos As Integer = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Position)), Integer)
         Dim l_Dn As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
         Dim l_PortName As String = CType(drSwitchSyncDataHuntGroup(l_SSyncEWSD_hgObj.Fn(SwitchSync_EWSD_HuntGroup.Fields.Port_Name)), String)
 

@@ -553,7 +553,7 @@ Partial Public Class SwitchSync
 
         Protected Overrides Function GetFilterFields() As FilterFields
             ' A mapping is matched by feature index, software load and feature name together.
-            Return FilterFields.NewFilter({Schema.FeatureKeyMapFeatIndex.Fields.GUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.SoftwareLoadGUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.FeatName.ToString})
+            Return FilterFields.NewFilter({Schema.FeatureKeyMapFeatIndex.Fields.GUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.SoftwareLoadGUID.ToString, Schema.FeatureKeyMapFeatIndex.Fields.FeatureGUID.ToString})
         End Function
 
         Protected Overrides Sub BeforeBeginCompare()

@@ -300,7 +300,7 @@ Partial Public Class SwitchSync
                 Dim DN As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Directory_Number)), String)
                 Dim positionNumber As Integer = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Position)), Integer)
                 Dim incomingPassword As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.IncomingPassword)), String)
-                Dim name As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Name)), String)
+                Dim name As String = CType(r(newSwitchSync_EWSD_HuntGroup.Fn(Schema.SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name)), String)
 
                 If delete Then
                     l_message = "DELETED RECORD: "
@@ -309,7 +309,7 @@ Partial Public Class SwitchSync
                 l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Position.ToString() & " = " & CStr(positionNumber)
                 ' The password itself is not written to the log
                 l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.IncomingPassword.ToString() & " = " & If(incomingPassword <> "", "********", "")
-                l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Name.ToString() & " = " & name
+                l_message = l_message & ", " & Schema.SwitchSync_EWSD_HuntGroup.Fields.Hunt_Group_Name.ToString() & " = " & name
             Else
                 Throw New UniqueException("Cannot update log with this sync type.")
             End If

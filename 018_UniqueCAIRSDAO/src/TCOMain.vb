@@ -199,7 +199,7 @@ Public Class TCOMain
     Private Sub GetAccountList(p_ModelState As ModelState)
         Dim lr_DisplayBuilderHelper As New DisplayBuilderHelper
         Dim lr_Schema As New TCOOrgAccountView
-        Dim lr_DataSet As DataSet = lr_DisplayBuilderHelper.BuildDisplayDataByUserPrivileges("SubscriberManager.List.AccountList", m_UserPrivs, Nothing, Nothing, p_ModelState)
+        Dim lr_DataSet As DataSet = lr_DisplayBuilderHelper.BuildDisplayDataByUserPrivileges("SubscriberManager.List.AccountList", m_UserPrivs, CType(Nothing, String), Nothing, p_ModelState)
         p_ModelState.HashTable.Item("DataSet") = lr_DataSet
     End Sub
 

@@ -13,7 +13,7 @@ Public Class TdmToVoipConversionAssociations
     ''' </summary>
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New Common.Actions.TdmToVoipConversionAssociations, "TdmToVoipConversionAssociations")
-        helper.PrimarySortField = Common.Schema.TDMToVoipAssociationMain.Fields.PrimaryKey.ToString
+        helper.PrimarySortField = Common.Schema.TDMToVoipAssociationMain.Fields.GUID.ToString
         helper.SourceSchema = New Common.Schema.TDMToVoipAssociationMain
         helper.Displays.InsertUpdate = "TdmToVoipConversionAssociations.InsertUpdate"
         helper.Displays.List = "TdmToVoipConversionAssociations.List"

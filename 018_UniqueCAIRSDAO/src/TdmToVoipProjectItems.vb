@@ -102,16 +102,16 @@ Public Class TdmToVoipProjectItems
     End Function
 
     Private Function IsExistingAs5300Set(ByVal voipSwitchGuid As Guid, voipNumber As String) As Boolean
-        Dim phone = Common.Schema.AS5300Phone.FirstOrDefault(
-            $"WHERE {NameOf(_table_AS5300PHONE.Fields.SwitchGUID)} = @0 AND {NameOf(_table_AS5300PHONE.Fields.User_Directory_Number)} = @1",
+        Dim phone = [Lib].Model.Display.AS5300Phone.FirstOrDefault(
+            $"WHERE {NameOf(Common.Schema.AS5300Phone.Fields.SwitchGUID)} = @0 AND {NameOf(Common.Schema.AS5300Phone.Fields.User_Directory_Number)} = @1",
             voipSwitchGuid, voipNumber)
 
         Return If(phone Is Nothing, False, True)
     End Function
 
     Private Function IsExistingCiscoSet(ByVal voipSwitchGuid As Guid, voipNumber As String) As Boolean
-        Dim directory = Common.Schema.CiscoDirectory.FirstOrDefault(
-            $"WHERE {NameOf(_table_CiscoVG248Directory.Fields.SwitchGUID)} = @0 AND {NameOf(_table_CiscoVG248Directory.Fields.Directory_Number)} = @1",
+        Dim directory = [Lib].Model.Display.CiscoDirectory.FirstOrDefault(
+            $"WHERE {NameOf(Common.Schema.CiscoDirectory.Fields.SwitchGUID)} = @0 AND {NameOf(Common.Schema.CiscoDirectory.Fields.Directory_Number)} = @1",
             voipSwitchGuid, voipNumber)
 
         Return If(directory Is Nothing, False, True)
@@ -150,7 +150,7 @@ Public Class TdmToVoipProjectItems
                                                                                        connection, _
                                                                                        "ConfiguredSetsLocation.List", _
                                                                                        m_UserPrivs, _
-                                                                                       Nothing)
+                                                                                       CType(Nothing, String))
                 While reader.Read()
                     Dim guidKey As Guid = GuidHelper.ObjectToGuid(reader("GUID").ToString())
                     Dim voipNumber As String = reader("Primary_Number").ToString()
@@ -264,7 +264,7 @@ Public Class TdmToVoipProjectItems
                 Dim itemGuid = CType(tDMToVoipProjectItemsData("GUID"), Guid)
                 ' The item is fetched again so that Update writes the full stored record and
                 ' not only the grid row.
-                Dim pItem = TDMToVoipProjectItem.FirstOrDefault($" Where {NameOf(_table_TDMToVoipProjectItem.Fields.GUID)} = @0 ",
+                Dim pItem = TDMToVoipProjectItem.FirstOrDefault($" Where {NameOf(Common.Schema.TDMToVoipProjectItems.Fields.GUID)} = @0 ",
                                                                 itemGuid)
 
                 Dim newSetting As Boolean = Not pItem.Convert_To_Existing_VoIP_Number
@@ -281,7 +281,7 @@ Public Class TdmToVoipProjectItems
     ''' </summary>
     Private Function GetToSwitchGuidFromProjectId(ByVal projectGuid As Guid) As Guid
         Dim projectItem =
-                Unique.Lib.Model.Display.TdmToVoipProjectToSwitch.FirstOrDefault($" Where {NameOf(_table_TdmToVoipProjectToSwitch.Fields.GUID)} = @0 ",
+                Unique.Lib.Model.Display.TdmToVoipProjectToSwitch.FirstOrDefault($" Where {NameOf(Common.Schema.View.TdmToVoipProjectToSwitch.Fields.GUID)} = @0 ",
                                                                                  projectGuid)
         Return projectItem.To_SwitchGuid
     End Function

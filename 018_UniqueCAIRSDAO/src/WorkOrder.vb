@@ -338,7 +338,7 @@ Public Class WorkOrder
         Dim p_workorderguid As Guid = New Guid(p_modelstate.HashTable("WorkOrderGUID").ToString)
         Dim dt_workorderCompleteView As DataTable = getWorkOrderCompleteTable(p_workorderguid)
         Dim workorderCompleteView As New Unique.CAIRS.Common.Schema.View.WorkOrderComplete
-        Dim EmailaddressField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.CreateUser_EmailAddress)
+        Dim EmailaddressField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.Sub_EmailAddress)
         Dim statuscode As String = p_modelstate.HashTable("StatusCode").ToString
         ' The email goes only to the order creator's address, and only when the order row
         ' exists and the address passes validation.
@@ -356,7 +356,7 @@ Public Class WorkOrder
         Dim FnCreateUserLastNameField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.User_LastName)
         Dim FnCreateUserNameField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.User_FirstName)
         Dim FnWorkOrderNoField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.WorkOrderNumber)
-        Dim FnCreateDateField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.CreateDate)
+        Dim FnCreateDateField As String = workorderCompleteView.Fn(View.WorkOrderComplete.Fields.System_OpenDate)
 
         ' Requires at least one row. CDate throws if CreateDate is DBNull.
         Dim firstName As String = p_wocTable.Rows(0)(FnCreateUserNameField).ToString
@@ -435,7 +435,7 @@ Public Class WorkOrder
         ' hold anything. The comma is added only when both are set. An empty woDesc leaves
         ' TroubleSummary unchanged rather than clearing it.
         If woDesc <> "" Then
-            dac.AddSQLExpression(schemaFields.Fn(Schema.WorkOrderMain.Fields.TroubleSummary, False), "=", woDesc, System.Data.DbType.String)
+            dac.AddSQLExpression(schemaFields.Fn(Schema.WorkOrderMain.Fields.Description, False), "=", woDesc, System.Data.DbType.String)
         End If
         If portalRequest <> "" Then
             If woDesc <> "" Then dac.AddRawSQLText(",")
@@ -479,7 +479,7 @@ Public Class WorkOrder
     Private Sub SendSubscriberEmailUpdate(dtWorkOrder As DataTable, workOrderGuid As Guid)
         Dim emailWorkOrder As New EmailWorkOrder
         ' Requires at least one row in dtWorkOrder. A DBNull Priority makes CInt throw.
-        Dim priority As Integer = CInt(dtWorkOrder.Rows(0)(Schema.WorkOrderMain.Fields.Priority.ToString))
+        Dim priority As Integer = CInt(dtWorkOrder.Rows(0)(Schema.WorkOrderMain.Fields.Current_Status.ToString))
         emailWorkOrder.SendSubscriberWorkOrderStatusUpdate(workOrderGuid, priority)
     End Sub
 
@@ -729,7 +729,7 @@ Public Class WorkOrder
         gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
         ' Entries logged by the System source are excluded from the history, and the newest
         ' entries are listed first.
-        gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.LogSource.ToString, "<>", DTO.Table.WorkOrderActivity.LogSource.System, DbType.Byte, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.WorkOrderActivity.Fields.SrcCode.ToString, "<>", DTO.Table.WorkOrderActivity.LogSource.System, DbType.Byte, ""))
 
         Dim dsHistory As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkOrderInformation.WorkOrderCautions", Me.m_UserPrivs, gp, OrderBy)
 
@@ -904,7 +904,7 @@ Public Class WorkOrder
 
         '== need to group the search items, as an AND group
         Dim gp As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-        Dim OrderBy As String = "ORDER BY " & View.WorkOrderDataField.Fields.Sequence.ToString
+        Dim OrderBy As String = "ORDER BY " & View.WorkOrderDataField.Fields.FieldPosition.ToString
         gp.AddItemToSearch(New Utilities.Search.Item(View.WorkOrderDataField.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
 
         Dim dsDataFieldAssoc As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkOrderInformation.DataFieldView", Me.m_UserPrivs, gp, OrderBy)
@@ -1058,7 +1058,7 @@ Public Class WorkOrder
 
             ' hlp(i) supplies the work order GUID for row i. A missing directory line is
             ' passed as Guid.Empty, which AssignComponent ignores.
-            AssignComponent(hlp(i), CType(compGuid, Guid), compType, dlGuid, compName)
+            AssignComponent(hlp.WorkOrderGUID(i), CType(compGuid, Guid), compType, dlGuid, compName)
         End If
 
     End Sub

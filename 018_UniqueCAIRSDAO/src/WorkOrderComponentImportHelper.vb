@@ -98,7 +98,7 @@ Public Class WorkOrderComponentImportHelper 'used to process data imports of wor
         m_ordinal_SubscriberGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.SubscriberGUID)).Ordinal
         m_ordinal_HardwareGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.HardwareGUID)).Ordinal
         m_ordinal_StandardSetDeviceGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.StandardSetDeviceGUID)).Ordinal
-        m_ordinal_StandardSetImportProjectGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.StandardSetImportProjectGUID)).Ordinal
+        m_ordinal_StandardSetImportProjectGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.BulkImportProjectGUID)).Ordinal
         m_ordinal_BillingAccountGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.BillingAccountGUID)).Ordinal
         m_ordinal_CellPhoneGUID = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.CellPhoneGUID)).Ordinal
         m_ordinal_CellPhoneNumber = m_dt.Columns(schWorkOrderComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.CellPhoneNumber)).Ordinal

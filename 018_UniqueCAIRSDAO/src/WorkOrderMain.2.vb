@@ -119,7 +119,7 @@ Partial Public Class WorkOrderMain
 
         For Each dr As DataRow In theDataTable.Rows
             Dim orderGUID As Guid
-            orderGUID = GuidHelper.ObjectToGuid(dr(schView.Fn(View.WorkPackageSelectionList.Fields.WorkOrderGUID)))
+            orderGUID = GuidHelper.ObjectToGuid(dr(schView.Fn(View.WorkPackageList.Fields.OrderGUID)))
 
             ' An empty GUID marks a package that has no work order yet. It is left out and
             ' reported as one warning for all such rows.
@@ -127,7 +127,7 @@ Partial Public Class WorkOrderMain
                 blnOrderGuidNotFound = True
             Else
                 Dim orderNumber As String
-                orderNumber = StringManip.ObjectToString(dr(schView.Fn(View.WorkPackageSelectionList.Fields.OrderNumber)))
+                orderNumber = StringManip.ObjectToString(dr(schView.Fn(View.WorkPackageList.Fields.Order_Number)))
 
                 ' Dictionary.Add throws if two selected rows carry the same order GUID. The
                 ' exception leaves this function and stops the whole close, not just that row.
@@ -426,8 +426,8 @@ Partial Public Class WorkOrderMain
         ' empty. For example, a group whose orders are open 2, 3 and 7 gives 4 in
         ' Average_Hours_Open.
         Dim selectClauseFields As String = MyBase.DoSummaryList_SelectClauseOverrideFields(p_modelState, groupByFields, displayKey) _
-         & ", AVG(" & View.WorkOrderListView.Fields.CurrentNumDaysOpen.ToString() & ") as Average_Hours_Open" _
-         & ", AVG(" & View.WorkOrderListView.Fields.CurrentNumDaysPastDue.ToString & ") as Average_Hours_Past_Due"
+         & ", AVG(" & View.WorkOrderListView.Fields.Total_Hours_Open.ToString() & ") as Average_Hours_Open" _
+         & ", AVG(" & View.WorkOrderListView.Fields.Total_Hours_Past_Due.ToString & ") as Average_Hours_Past_Due"
         Return selectClauseFields
     End Function
 

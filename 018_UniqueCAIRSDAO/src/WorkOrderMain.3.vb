@@ -150,7 +150,7 @@ Partial Public Class WorkOrderMain
 
 		' Validate if NPA or NXX has to be obtained from db
 		Dim fldServiceNpa As String = Common.Schema.WorkOrderMain.Fields.GeneralTaskNPA.ToString
-		Dim webLineOut As String = Common.Schema.WorkOrderMain.Fields.SubscribersTCOGUID.ToString
+		Dim webLineOut As String = Common.Schema.WorkOrderMain.Fields.TCOGuid.ToString
 		Dim idSubscriberArea As Guid = GuidHelper.ObjectToGuid(orderDr.Item(fldServiceNpa))
 		Dim idSubscriberCo As Guid = GuidHelper.ObjectToGuid(orderDr.Item(webLineOut))
 
@@ -317,7 +317,7 @@ Partial Public Class WorkOrderMain
 	Private Sub DoInsert_ManageTCOGuid(ByVal p_modelState As Utilities.ModelState, drWorkOrder As DataRow, schWorkOrder As Common.Schema.WorkOrderMain)
 		' Validate if NPA or NXX has to be obtained from db
 		Dim fldServiceNpa As String = schWorkOrder.Fn(Common.Schema.WorkOrderMain.Fields.GeneralTaskNPA, False)
-		Dim fldSubscriberTco As String = schWorkOrder.Fn(Common.Schema.WorkOrderMain.Fields.SubscribersTCOGUID, False)
+		Dim fldSubscriberTco As String = schWorkOrder.Fn(Common.Schema.WorkOrderMain.Fields.TCOGuid, False)
 
 		Dim subscriberGuid As Guid = GuidHelper.ObjectToGuid(drWorkOrder(fldServiceNpa))
 		Dim tcoGuid As Guid = GuidHelper.ObjectToGuid(drWorkOrder(fldSubscriberTco))

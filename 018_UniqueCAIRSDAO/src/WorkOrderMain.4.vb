@@ -28,7 +28,7 @@ Partial Public Class WorkOrderMain
         Dim newRow As DataRow = table.Rows(0)
         ' DirectCast throws if the BaseID cell is DBNull. Only an explicit Guid.Empty falls
         ' back to the "WorkOrderGUID" entry.
-        Dim woGuid As Guid = DirectCast(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.BaseID)), Guid)
+        Dim woGuid As Guid = DirectCast(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.GUID)), Guid)
         If (woGuid = [Guid].Empty) Then
             woGuid = GuidHelper.ObjectToGuid(p_modelState.HashTable("WorkOrderGUID"))
         End If
@@ -42,8 +42,8 @@ Partial Public Class WorkOrderMain
         Dim origWoDueDate As Date? = ConvHelper.TryDate(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Due_Date), DataRowVersion.Original))
 
 
-        Dim mainPhone As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.MainPhone)).ToString
-        Dim projID As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.CustomerWorkOrderCode)).ToString
+        Dim mainPhone As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Contact_Phone)).ToString
+        Dim projID As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Alternate_Order_Number)).ToString
         Dim nsdc As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.NSDC)).ToString
         ' CBool throws on a DBNull IsTrouble, so the row must carry a value.
         Dim isTrouble As Boolean = CBool(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket)))
@@ -63,9 +63,9 @@ Partial Public Class WorkOrderMain
             commandBuilder.AddRawSQLText(", ")
         End If
 
-        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.MainPhone), "=", mainPhone, DbType.String)
+        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Contact_Phone), "=", mainPhone, DbType.String)
         commandBuilder.AddRawSQLText(", ")
-        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.CustomerWorkOrderCode), "=", projID, DbType.String)
+        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Alternate_Order_Number), "=", projID, DbType.String)
         commandBuilder.AddRawSQLText(", ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Description), "=", description, DbType.String)
         commandBuilder.AddRawSQLText(", ")
@@ -73,7 +73,7 @@ Partial Public Class WorkOrderMain
         commandBuilder.AddRawSQLText(", ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean)
         commandBuilder.AddRawSQLText(" WHERE ")
-        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.BaseID), "=", woGuid, DbType.Guid)
+        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.GUID), "=", woGuid, DbType.Guid)
 
         Dim cmd As System.Data.Common.DbCommand = commandBuilder.BuildDbCommand(True)
         ' The update runs before the activity entries, so a statement that throws leaves no

@@ -125,7 +125,7 @@ Partial Public Class WorkOrderMain
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.AccountGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.OrganizationGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.OrganizationGUID.ToString())
-            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.AssetGUID.ToString())
+            CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.SwitchGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.BuildingGUID.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.Contact_Name.ToString())
             CreateWorkOrderFromModel_SetDbValue(p_modelState, drOrderMain, Schema.WorkOrderMain.Fields.Contact_Phone.ToString())
@@ -383,7 +383,7 @@ Partial Public Class WorkOrderMain
             .Item(Schema.WorkOrderMain.Fields.SiteGUID.ToString()) = dtoProject.SiteGUID
             .Item(Schema.WorkOrderMain.Fields.OrganizationGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.OrganizationGUID)
             .Item(Schema.WorkOrderMain.Fields.OrganizationGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.SubscriberGUID)
-            .Item(Schema.WorkOrderMain.Fields.AssetGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.SwitchGUID)
+            .Item(Schema.WorkOrderMain.Fields.SwitchGUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.SwitchGUID)
             If buildingGuid <> Guid.Empty Then
                 .Item(Schema.WorkOrderMain.Fields.BuildingGUID.ToString()) = buildingGuid
             Else
@@ -434,7 +434,7 @@ Partial Public Class WorkOrderMain
                 .Item(Schema.WorkOrderMain.Fields.OrganizationGUID.ToString()) = organizationGuid
             End If
             If assetGuid <> Guid.Empty Then
-                .Item(Schema.WorkOrderMain.Fields.AssetGUID.ToString()) = assetGuid
+                .Item(Schema.WorkOrderMain.Fields.SwitchGUID.ToString()) = assetGuid
             End If
             If streetGuid <> Guid.Empty Then
                 .Item(Schema.WorkOrderMain.Fields.StreetGUID.ToString()) = streetGuid

@@ -453,12 +453,12 @@ Partial Public Class WorkOrderMain
         Dim table As DataTable = ds.Tables(0)
 
         Dim sch As Unique.CAIRS.Common.Schema.WorkOrderMain = New Unique.CAIRS.Common.Schema.WorkOrderMain()
-        Dim column As System.Data.DataColumn = table.Columns(sch.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.OrderName, False))
+        Dim column As System.Data.DataColumn = table.Columns(sch.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.Order_Number, False))
         ' Makes OrderName a required value in the import table.
         column.AllowDBNull = False
 
         ' These columns are shown and made editable so they can be filled in during import.
-        Me.Do_ImportInsertBegin_ProcessColumns(table, Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.OrderName,
+        Me.Do_ImportInsertBegin_ProcessColumns(table, Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.Order_Number,
                                                Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.WorkFlowGUID,
                                                Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.OrganizationGUID)
 
@@ -550,7 +550,7 @@ Partial Public Class WorkOrderMain
         Dim record = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
 
         Dim args As Unique.CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo = Unique.CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
-        args.OrderByDefaultList.Add(New Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem("Activity_Date", Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.DESC))
+        args.OrderByDefaultList.Add(New Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem("Activity_Date", Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Descending))
         Using cmd As New Unique.CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of Unique.DTO.Table.WorkOrderActivity.DTOBasic)(args)
             cmd.SearchGuidFieldName = "OrderGUID"
             Using cmdReader As Unique.CoreBase.Root.DAOCore.DAODataCommand.LoadByCriteriaReadManager(Of Unique.DTO.Table.WorkOrderActivity.DTOBasic) = cmd.LoadReadManager(record)

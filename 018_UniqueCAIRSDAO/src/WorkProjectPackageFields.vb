@@ -225,7 +225,7 @@ Public Class WorkProjectPackageFields
 
             ' The cancel date is written back under the project's PackageCancelDate name only when
             ' the project was closed. If the key is absent, the project stayed open.
-            p_modelState.HashTable(UNI.Schema.WorkProject.Fields.PackageCancelDate.ToString) = dtCancelDate
+            p_modelState.HashTable(UNI.Schema.WorkPackage.Fields.PackageCancelDate.ToString) = dtCancelDate
         End If
 
     End Sub
@@ -387,7 +387,7 @@ Public Class WorkProjectPackageFields
                                     UNI.Display.Properties.ColumnIsDropdown(dc) = True
                                 End If
 
-                            Case UNI.Schema.WorkFlowCustomField.Type.DateTime
+                            Case UNI.Schema.WorkFlowCustomField.Type.EntryDate
                                 dc.MaxLength = -1
                                 dc.DataType = GetType(DateTime)
                         End Select
@@ -649,12 +649,12 @@ Public Class WorkProjectPackageFields
 
                 group.AddItemToSearch(New utils.Search.Item(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.Active, False), "=", False, System.Data.DbType.Boolean, "", utils.Search.SimpleSqlFunctionType.None))
                 Dim dtWOFIELD As DataTable = DoSelectWithoutDisplay(schemaWOField.TableName, group, True, Nothing, 0, "*", Nothing, False, False)
-                Dim iOrdinalNewFieldValue As Integer = dtWOFIELD.Columns(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.OriginalFieldValue, False)).Ordinal
+                Dim iOrdinalNewFieldValue As Integer = dtWOFIELD.Columns(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.Value, False)).Ordinal
                 ' If the value is longer than OriginalFieldValue allows, it goes to NewFieldValue
                 ' instead. A MaxLength of -1 is smaller than any length, so an unlimited column
                 ' also sends a non-empty value to NewFieldValue.
                 If dtWOFIELD.Columns(iOrdinalNewFieldValue).MaxLength < fieldvalue.Length Then
-                    iOrdinalNewFieldValue = dtWOFIELD.Columns(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.NewFieldValue, False)).Ordinal
+                    iOrdinalNewFieldValue = dtWOFIELD.Columns(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.ExtendedValue, False)).Ordinal
                 End If
 
                 For Each drWOF As DataRow In dtWOFIELD.Rows

@@ -55,16 +55,17 @@ namespace Infragistics.Documents.Graphics
         public static Brush LightGray { get { return new SolidColorBrush(new Color(System.Drawing.Color.LightGray)); } }
     }
 
-    /// <summary>A font: family, size in points, bold/italic/underline.</summary>
+    /// <summary>A font: family, size in points, bold/italic/underline/strikeout.</summary>
     public class Font
     {
-        public Font(System.Drawing.Font font) : this(font.Name, font.SizeInPoints) { Bold = font.Bold; Italic = font.Italic; Underline = font.Underline; }
+        public Font(System.Drawing.Font font) : this(font.Name, font.SizeInPoints) { Bold = font.Bold; Italic = font.Italic; Underline = font.Underline; Strikeout = font.Strikeout; }
         public Font(string name, float size) { Name = name; Size = size; }
         public string Name { get; set; }
         public float Size { get; set; }
         public bool Bold { get; set; }
         public bool Italic { get; set; }
         public bool Underline { get; set; }
+        public bool Strikeout { get; set; }
     }
 
     /// <summary>An image to draw in a document.</summary>

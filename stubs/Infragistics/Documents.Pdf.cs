@@ -121,7 +121,7 @@ namespace Infragistics.Documents.Report
         private static System.Drawing.Color ToColor(Color color) { return color == null ? System.Drawing.Color.Black : color.ToColor(); }
         public void DrawText(string text, Font font, Color color, float x, float y)
         {
-            System.Drawing.FontStyle style = (font.Bold ? System.Drawing.FontStyle.Bold : 0) | (font.Italic ? System.Drawing.FontStyle.Italic : 0) | (font.Underline ? System.Drawing.FontStyle.Underline : 0);
+            System.Drawing.FontStyle style = (font.Bold ? System.Drawing.FontStyle.Bold : 0) | (font.Italic ? System.Drawing.FontStyle.Italic : 0) | (font.Underline ? System.Drawing.FontStyle.Underline : 0) | (font.Strikeout ? System.Drawing.FontStyle.Strikeout : 0);
             using (System.Drawing.Font f = new System.Drawing.Font(font.Name ?? "Arial", font.Size > 0 ? font.Size : 10, style, System.Drawing.GraphicsUnit.Point))
             using (System.Drawing.SolidBrush b = new System.Drawing.SolidBrush(ToColor(color)))
                 g.DrawString(text ?? string.Empty, f, b, x, y, System.Drawing.StringFormat.GenericTypographic);
@@ -619,7 +619,7 @@ namespace Infragistics.Documents.Report
 
         internal static XFont ToXFont(Font font)
         {
-            XFontStyleEx style = (font.Bold ? XFontStyleEx.Bold : 0) | (font.Italic ? XFontStyleEx.Italic : 0) | (font.Underline ? XFontStyleEx.Underline : 0);
+            XFontStyleEx style = (font.Bold ? XFontStyleEx.Bold : 0) | (font.Italic ? XFontStyleEx.Italic : 0) | (font.Underline ? XFontStyleEx.Underline : 0) | (font.Strikeout ? XFontStyleEx.Strikeout : 0);
             return new XFont(font.Name ?? "Arial", font.Size > 0 ? font.Size : 10, style);
         }
     }

@@ -314,6 +314,9 @@ namespace Infragistics.Win.UltraWinGrid
         public Infragistics.Win.UltraWinMaskedEdit.MaskMode MaskDisplayMode { get; set; }
         public Infragistics.Win.UltraWinMaskedEdit.MaskMode MaskClipMode { get; set; }
         public string RegexPattern { get; set; }
+        /// <summary>The smallest and largest value a cell of the column takes; an edit outside them is refused (Nothing: no limit).</summary>
+        public object MinValue { get; set; }
+        public object MaxValue { get; set; }
         public object DefaultCellValue { get; set; }
         public int FieldLen { get; set; }
         public bool TabStop { get; set; } = true;

@@ -532,13 +532,32 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void Grid_CellValidating(object sender, DataGridViewCellValidatingEventArgs e)
         {
-            if (e.RowIndex < 0 || e.ColumnIndex < 0 || !grid.IsCurrentCellDirty || BeforeCellUpdate == null) return;
+            if (e.RowIndex < 0 || e.ColumnIndex < 0 || !grid.IsCurrentCellDirty) return;
+            if (!InColumnRange(grid.Columns[e.ColumnIndex].Tag as UltraGridColumn, e.FormattedValue)) { e.Cancel = true; return; }
+            if (BeforeCellUpdate == null) return;
             DataGridViewRow r = grid.Rows[e.RowIndex];
             if (r.IsNewRow) return;
             BeforeCellUpdateEventArgs args = new BeforeCellUpdateEventArgs(WrapRow(r).Cells[e.ColumnIndex], e.FormattedValue);
             BeforeCellUpdate(this, args);
             if (args.Cancel) { e.Cancel = true; grid.CancelEdit(); }
             else if (!Equals(args.NewValue, e.FormattedValue)) replacedValue = new KeyValuePair<DataGridViewCell, object>(r.Cells[e.ColumnIndex], args.NewValue);
+        }
+
+        /// <summary>False when the edited text, read as the type of the column's MinValue/MaxValue, lies outside them.</summary>
+        private static bool InColumnRange(UltraGridColumn column, object value)
+        {
+            if (column == null || (column.MinValue == null && column.MaxValue == null)) return true;
+            string text = Convert.ToString(value);
+            if (string.IsNullOrWhiteSpace(text)) return true;
+            try
+            {
+                IComparable min = column.MinValue as IComparable, max = column.MaxValue as IComparable;
+                if (min != null && min.CompareTo(Convert.ChangeType(text, column.MinValue.GetType())) > 0) return false;
+                if (max != null && max.CompareTo(Convert.ChangeType(text, column.MaxValue.GetType())) < 0) return false;
+            }
+            catch (FormatException) { }
+            catch (InvalidCastException) { }
+            return true;
         }
 
         internal void RaiseInitializeRow(UltraGridRow row)

@@ -246,6 +246,7 @@ namespace Infragistics.Win.UltraWinStatusBar
     {
         private readonly UltraStatusBar bar;
         internal StatusPanelsCollection(UltraStatusBar bar) { this.bar = bar; }
+        public UltraStatusPanel Add() { return Add((string)null); }
         public UltraStatusPanel Add(string key) { return Add(key, PanelStyle.Text); }
         public UltraStatusPanel Add(string key, PanelStyle style) { UltraStatusPanel p = new UltraStatusPanel(key) { Style = style }; Add(p); return p; }
         public int Add(UltraStatusPanel panel) { InternalAdd(panel); bar.Sync(); return Count - 1; }

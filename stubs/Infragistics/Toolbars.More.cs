@@ -82,9 +82,13 @@ namespace Infragistics.Win.UltraWinToolbars
         public DropDownArrowStyle DropDownArrowStyleResolved { get { return DropDownArrowStyle == DropDownArrowStyle.Default ? DropDownArrowStyle.Standard : DropDownArrowStyle; } }
     }
 
+    /// <summary>Which items of a gallery show their text.</summary>
+    public enum ShowGalleryItemText { AllItems }
+
     public partial class PopupGalleryTool
     {
-        public bool ShowItemText { get; set; } = true;
+        /// <summary>Which gallery items show their text (kept; the drop-down shows every item's text).</summary>
+        public ShowGalleryItemText ShowItemText { get; set; } = ShowGalleryItemText.AllItems;
         public bool ShowPreviewInRibbon { get; set; }
         public int MinPreviewColumns { get; set; }
         public int MaxPreviewColumns { get; set; }

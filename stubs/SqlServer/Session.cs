@@ -165,6 +165,8 @@ namespace SqlServerStandIn
                     case "23502": return new TdsException(515, "Cannot insert the value NULL into column '" + pe.ColumnName + "', table '" + pe.TableName + "'; column does not allow nulls.");
                     case "TD701": return new TdsException(3701, m, 11);
                     case "TD726": return new TdsException(3726, m);
+                    case "TD828": return new TdsException(1828, m);
+                    case "TD921": return new TdsException(1921, m);
                     case "42701": return new TdsException(2705, "Column names in each table must be unique. " + m);
                     case "42710": return new TdsException(2714, "There is already an object named '" + Quoted(m) + "' in the database.");
                     case "42P07": return new TdsException(2714, "There is already an object named '" + Quoted(m) + "' in the database.");
@@ -722,7 +724,7 @@ namespace SqlServerStandIn
                 }
                 if (s.Names.Count > 0) _server.Declare(_pg, _db, s.Names);
                 if (s.Silent) return;
-                foreach (var (cols, rows, schema) in sets) TinyInts(cols, schema);
+                foreach (var (cols, rows, schema) in sets) { TinyInts(cols, schema); RowVersions(cols, schema); }
                 foreach (var (cols, rows, schema) in sets)
                 {
                     var tables = _keyInfo ? BaseTables(cols, schema, names) : null;
@@ -769,7 +771,7 @@ namespace SqlServerStandIn
                 cols[i].BaseColumn = column;
                 bool identity = c.IsAutoIncrement == true || c.IsIdentity == true;
                 bool computed = generated.Contains((c.TableOID, c.ColumnAttributeNumber ?? 0));
-                cols[i].Flags = (ushort)((c.AllowDBNull == false ? 0 : 1) | (identity ? 0x10 : computed ? 0x20 : 0x08));
+                cols[i].Flags = (ushort)((c.AllowDBNull == false ? 0 : 1) | (identity ? 0x10 : computed ? 0x20 : cols[i].UserType == 80 ? 0 : 0x08));
             }
             return tables;
         }
@@ -789,6 +791,26 @@ namespace SqlServerStandIn
             }
             for (int i = 0; i < cols.Count; i++)
                 if (tiny.Contains(((long)schema[i].TableOID, schema[i].ColumnAttributeNumber ?? 0))) cols[i].MaxLen = 1;
+        }
+
+        /// <summary>Table columns declared rowversion/timestamp (a domain over bytea, which results report as bytea): binary(8), user type 80.</summary>
+        void RowVersions(List<TypeInfo> cols, System.Collections.ObjectModel.ReadOnlyCollection<Npgsql.Schema.NpgsqlDbColumn> schema)
+        {
+            var oids = Enumerable.Range(0, cols.Count).Where(i => cols[i].Type == TdsType.BigVarBinary && schema[i].TableOID != 0)
+                .Select(i => (long)schema[i].TableOID).Distinct().ToArray();
+            if (oids.Length == 0) return;
+            var stamps = new HashSet<(long, int)>();
+            using (var cmd = new NpgsqlCommand("SELECT attrelid::bigint, attnum::int FROM pg_attribute WHERE atttypid = to_regtype('rowversion') AND attrelid::bigint = ANY(@t)", _pg))
+            {
+                cmd.Parameters.AddWithValue("t", oids);
+                using var rd = cmd.ExecuteReader();
+                while (rd.Read()) stamps.Add((rd.GetInt64(0), rd.GetInt32(1)));
+            }
+            for (int i = 0; i < cols.Count; i++)
+                if (stamps.Contains(((long)schema[i].TableOID, schema[i].ColumnAttributeNumber ?? 0)))
+                {
+                    cols[i].Type = TdsType.BigBinary; cols[i].MaxLen = 8; cols[i].UserType = 80;
+                }
         }
 
         static bool IsDdl(string sql)

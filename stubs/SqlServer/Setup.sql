@@ -6,6 +6,12 @@ CREATE SCHEMA IF NOT EXISTS sys;
 CREATE TABLE IF NOT EXISTS sys.tds_names (lname text PRIMARY KEY, name text NOT NULL);
 -- stored procedures: kept as their T-SQL, run by the stand-in
 CREATE TABLE IF NOT EXISTS sys.tds_procedures (lname text PRIMARY KEY, definition text NOT NULL);
+-- file groups, files and where tables and indexes are stored (see sys.data_spaces below)
+CREATE TABLE IF NOT EXISTS sys.tds_filegroups (data_space_id integer PRIMARY KEY, name citext UNIQUE NOT NULL, is_default boolean NOT NULL DEFAULT false);
+INSERT INTO sys.tds_filegroups VALUES (1, 'PRIMARY', true) ON CONFLICT DO NOTHING;
+CREATE TABLE IF NOT EXISTS sys.tds_files (file_id integer PRIMARY KEY, data_space_id integer NOT NULL, name citext UNIQUE NOT NULL,
+  physical_name citext NOT NULL, size integer NOT NULL, growth integer NOT NULL, is_percent_growth boolean NOT NULL);
+CREATE TABLE IF NOT EXISTS sys.tds_spaces (lname text PRIMARY KEY, data_space_id integer NOT NULL);
 -- bit columns take 0/1 as on SQL Server: stored (assignment), compared (= and <>)
 UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'int4'::regtype AND casttarget = 'bool'::regtype AND castcontext <> 'a';
 CREATE OR REPLACE FUNCTION sys.tds_bit_eq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 = ($2 <> 0)';
@@ -23,6 +29,38 @@ END $$;
 -- tinyint: a smallint from 0 to 255 that results give back as tinyint
 DO $$ BEGIN
   IF to_regtype('tinyint') IS NULL THEN CREATE DOMAIN tinyint AS smallint CHECK (VALUE BETWEEN 0 AND 255); END IF;
+END $$;
+-- rowversion (timestamp): an 8-byte number from the database's counter (@@DBTS) that the server sets on every insert and
+-- update of a row; a column added to a table with rows gets one per row (the domain's default). Results give it back as binary(8).
+CREATE SEQUENCE IF NOT EXISTS sys.tds_dbts;
+CREATE OR REPLACE FUNCTION sys.tds_next_rowversion() RETURNS bytea LANGUAGE sql VOLATILE AS 'SELECT int8send(nextval(''sys.tds_dbts''))';
+DO $$ BEGIN
+  IF to_regtype('rowversion') IS NULL THEN CREATE DOMAIN rowversion AS bytea DEFAULT sys.tds_next_rowversion(); END IF;
+END $$;
+CREATE OR REPLACE FUNCTION sys.tds_set_rowversion() RETURNS trigger LANGUAGE plpgsql AS $$
+DECLARE c text;
+BEGIN
+  FOR c IN SELECT attname FROM pg_attribute WHERE attrelid = TG_RELID AND atttypid = 'rowversion'::regtype AND attnum > 0 AND NOT attisdropped LOOP
+    NEW := jsonb_populate_record(NEW, jsonb_build_object(c, sys.tds_next_rowversion()));
+  END LOOP;
+  RETURN NEW;
+END $$;
+-- every table that gets a rowversion column (CREATE TABLE, ALTER TABLE ADD, SELECT INTO) gets the trigger that sets it
+CREATE OR REPLACE FUNCTION sys.tds_rowversion_tables() RETURNS event_trigger LANGUAGE plpgsql AS $$
+DECLARE r record;
+BEGIN
+  FOR r IN SELECT DISTINCT d.objid FROM pg_event_trigger_ddl_commands() d JOIN pg_class k ON k.oid = d.objid
+      WHERE d.classid = 'pg_class'::regclass AND k.relkind IN ('r', 'p')
+        AND EXISTS (SELECT 1 FROM pg_attribute a WHERE a.attrelid = d.objid AND a.atttypid = 'rowversion'::regtype AND a.attnum > 0 AND NOT a.attisdropped)
+        AND NOT EXISTS (SELECT 1 FROM pg_trigger t WHERE t.tgrelid = d.objid AND t.tgname = 'tds_rowversion') LOOP
+    EXECUTE format('CREATE TRIGGER tds_rowversion BEFORE INSERT OR UPDATE ON %s FOR EACH ROW EXECUTE FUNCTION sys.tds_set_rowversion()', r.objid::regclass);
+  END LOOP;
+END $$;
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_event_trigger WHERE evtname = 'tds_rowversion_tables') THEN
+    CREATE EVENT TRIGGER tds_rowversion_tables ON ddl_command_end WHEN TAG IN ('CREATE TABLE', 'ALTER TABLE', 'CREATE TABLE AS', 'SELECT INTO')
+      EXECUTE FUNCTION sys.tds_rowversion_tables();
+  END IF;
 END $$;
 -- string concatenation with +
 CREATE OR REPLACE FUNCTION sys.tds_concat(citext, citext) RETURNS citext LANGUAGE sql IMMUTABLE STRICT AS 'SELECT ($1::text || $2::text)::citext';
@@ -89,46 +127,60 @@ CREATE OR REPLACE FUNCTION datediff(text, timestamp, timestamp) RETURNS integer 
 CREATE OR REPLACE FUNCTION datediff(text, integer, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT datediff($1, TIMESTAMP '1900-01-01' + $2 * INTERVAL '1 day', $3) $$;
 CREATE OR REPLACE FUNCTION datediff(text, timestamp, integer) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT datediff($1, $2, TIMESTAMP '1900-01-01' + $3 * INTERVAL '1 day') $$;
 CREATE OR REPLACE FUNCTION dateadd(text, numeric, integer) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$ SELECT dateadd($1, $2, TIMESTAMP '1900-01-01' + $3 * INTERVAL '1 day') $$;
--- catalog views that the product's DDL code reads (names in the case they were declared)
+-- catalog views that the product's DDL code reads (names in the case they were declared; joined, not looked up per row,
+-- so that a filter on a name stays fast)
 CREATE OR REPLACE FUNCTION sys.tds_name(text) RETURNS citext LANGUAGE sql STABLE AS
   'SELECT coalesce((SELECT name FROM sys.tds_names WHERE lname = $1), $1)::citext';
 CREATE OR REPLACE VIEW sys.tds_tables AS
-  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(c.relname) AS table_name,
+  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(n.name, c.relname)::citext AS table_name,
          (CASE c.relkind WHEN 'v' THEN 'VIEW' ELSE 'BASE TABLE' END)::citext AS table_type
-  FROM pg_class c WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p');
+  FROM pg_class c LEFT JOIN sys.tds_names n ON n.lname = c.relname WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p');
+DROP VIEW IF EXISTS sys.tds_views;
 CREATE OR REPLACE VIEW sys.tds_views AS
-  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(v.table_name) AS table_name,
-         v.view_definition::citext AS view_definition, 'NONE'::citext AS check_option, 'NO'::citext AS is_updatable
-  FROM information_schema.views v WHERE v.table_schema = 'public';
+  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(n.name, c.relname)::citext AS table_name,
+         pg_get_viewdef(c.oid)::citext AS view_definition, 'NONE'::citext AS check_option, 'NO'::citext AS is_updatable
+  FROM pg_class c LEFT JOIN sys.tds_names n ON n.lname = c.relname WHERE c.relnamespace = 'public'::regnamespace AND c.relkind = 'v';
 CREATE OR REPLACE VIEW sys.tds_columns AS
-  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(c.table_name) AS table_name,
-         sys.tds_name(c.column_name) AS column_name, c.ordinal_position::integer AS ordinal_position, c.column_default::citext AS column_default,
+  SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(nt.name, c.table_name)::citext AS table_name,
+         coalesce(nc.name, c.column_name)::citext AS column_name, c.ordinal_position::integer AS ordinal_position, c.column_default::citext AS column_default,
          c.is_nullable::citext AS is_nullable,
          (CASE c.data_type WHEN 'citext' THEN 'nvarchar' WHEN 'USER-DEFINED' THEN 'nvarchar' WHEN 'integer' THEN 'int' WHEN 'boolean' THEN 'bit' WHEN 'uuid' THEN 'uniqueidentifier'
            WHEN 'timestamp without time zone' THEN 'datetime' WHEN 'bytea' THEN 'varbinary' WHEN 'double precision' THEN 'float' WHEN 'numeric' THEN 'decimal'
            WHEN 'character varying' THEN 'nvarchar' WHEN 'text' THEN 'nvarchar' ELSE c.data_type END)::citext AS data_type,
          (CASE WHEN c.data_type IN ('citext', 'USER-DEFINED', 'text') THEN -1 ELSE c.character_maximum_length END)::integer AS character_maximum_length,
          c.numeric_precision::smallint AS numeric_precision, c.numeric_scale::integer AS numeric_scale
-  FROM information_schema.columns c WHERE c.table_schema = 'public';
+  FROM information_schema.columns c LEFT JOIN sys.tds_names nt ON nt.lname = c.table_name LEFT JOIN sys.tds_names nc ON nc.lname = c.column_name WHERE c.table_schema = 'public';
+-- (read straight from pg_constraint: PostgreSQL's information_schema views are too slow for the creator's many lookups)
+DROP VIEW IF EXISTS sys.tds_referential_constraints, sys.tds_key_column_usage, sys.tds_table_constraints;
 CREATE OR REPLACE VIEW sys.tds_table_constraints AS
-  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, sys.tds_name(t.constraint_name) AS constraint_name,
-         current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(t.table_name) AS table_name, t.constraint_type::citext AS constraint_type
-  FROM information_schema.table_constraints t WHERE t.table_schema = 'public' AND t.constraint_type <> 'CHECK';
+  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, coalesce(nk.name, k.conname)::citext AS constraint_name,
+         current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(nt.name, t.relname)::citext AS table_name,
+         (CASE k.contype WHEN 'p' THEN 'PRIMARY KEY' WHEN 'u' THEN 'UNIQUE' ELSE 'FOREIGN KEY' END)::citext AS constraint_type
+  FROM pg_constraint k JOIN pg_class t ON t.oid = k.conrelid LEFT JOIN sys.tds_names nk ON nk.lname = k.conname LEFT JOIN sys.tds_names nt ON nt.lname = t.relname
+  WHERE t.relnamespace = 'public'::regnamespace AND k.contype IN ('p', 'u', 'f');
 CREATE OR REPLACE VIEW sys.tds_key_column_usage AS
-  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, sys.tds_name(k.constraint_name) AS constraint_name,
-         current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, sys.tds_name(k.table_name) AS table_name,
-         sys.tds_name(k.column_name) AS column_name, k.ordinal_position::integer AS ordinal_position
-  FROM information_schema.key_column_usage k WHERE k.table_schema = 'public';
+  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, coalesce(nk.name, k.conname)::citext AS constraint_name,
+         current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(nt.name, t.relname)::citext AS table_name,
+         coalesce(nc.name, a.attname)::citext AS column_name, u.n::integer AS ordinal_position
+  FROM pg_constraint k JOIN pg_class t ON t.oid = k.conrelid CROSS JOIN LATERAL unnest(k.conkey) WITH ORDINALITY AS u(attnum, n)
+    JOIN pg_attribute a ON a.attrelid = k.conrelid AND a.attnum = u.attnum
+    LEFT JOIN sys.tds_names nk ON nk.lname = k.conname LEFT JOIN sys.tds_names nt ON nt.lname = t.relname LEFT JOIN sys.tds_names nc ON nc.lname = a.attname
+  WHERE t.relnamespace = 'public'::regnamespace AND k.contype IN ('p', 'u', 'f');
 CREATE OR REPLACE VIEW sys.tds_referential_constraints AS
-  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, sys.tds_name(r.constraint_name) AS constraint_name,
-         current_database()::citext AS unique_constraint_catalog, 'dbo'::citext AS unique_constraint_schema, sys.tds_name(r.unique_constraint_name) AS unique_constraint_name,
-         r.match_option::citext AS match_option, r.update_rule::citext AS update_rule, r.delete_rule::citext AS delete_rule
-  FROM information_schema.referential_constraints r WHERE r.constraint_schema = 'public';
+  SELECT current_database()::citext AS constraint_catalog, 'dbo'::citext AS constraint_schema, coalesce(nk.name, k.conname)::citext AS constraint_name,
+         current_database()::citext AS unique_constraint_catalog, 'dbo'::citext AS unique_constraint_schema,
+         coalesce(nu.name, u.conname, ui.relname)::citext AS unique_constraint_name, 'SIMPLE'::citext AS match_option,
+         (CASE k.confupdtype WHEN 'c' THEN 'CASCADE' WHEN 'n' THEN 'SET NULL' WHEN 'd' THEN 'SET DEFAULT' ELSE 'NO ACTION' END)::citext AS update_rule,
+         (CASE k.confdeltype WHEN 'c' THEN 'CASCADE' WHEN 'n' THEN 'SET NULL' WHEN 'd' THEN 'SET DEFAULT' ELSE 'NO ACTION' END)::citext AS delete_rule
+  FROM pg_constraint k JOIN pg_class t ON t.oid = k.conrelid
+    LEFT JOIN pg_constraint u ON u.conindid = k.conindid AND u.conrelid = k.confrelid AND u.contype IN ('p', 'u') LEFT JOIN pg_class ui ON ui.oid = k.conindid
+    LEFT JOIN sys.tds_names nk ON nk.lname = k.conname LEFT JOIN sys.tds_names nu ON nu.lname = coalesce(u.conname, ui.relname)
+  WHERE t.relnamespace = 'public'::regnamespace AND k.contype = 'f';
 CREATE OR REPLACE VIEW sys.objects AS
-  SELECT c.oid::integer AS object_id, sys.tds_name(c.relname) AS name, 1 AS schema_id,
+  SELECT c.oid::integer AS object_id, coalesce(n.name, c.relname)::citext AS name, 1 AS schema_id,
          (CASE c.relkind WHEN 'v' THEN 'V' WHEN 'i' THEN 'IX' ELSE 'U' END)::citext AS type,
          (CASE c.relkind WHEN 'v' THEN 'VIEW' ELSE 'USER_TABLE' END)::citext AS type_desc
-  FROM pg_class c WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p')
+  FROM pg_class c LEFT JOIN sys.tds_names n ON n.lname = c.relname WHERE c.relnamespace = 'public'::regnamespace AND c.relkind IN ('r', 'v', 'p')
   UNION ALL
   SELECT hashtext(p.lname), sys.tds_name(p.lname), 1, 'P'::citext, 'SQL_STORED_PROCEDURE'::citext FROM sys.tds_procedures p;
 CREATE OR REPLACE VIEW sys.sysobjects AS SELECT name, object_id AS id, type AS xtype, type, 1 AS uid FROM sys.objects;
@@ -147,14 +199,17 @@ CREATE OR REPLACE FUNCTION objectproperty(integer, text) RETURNS integer LANGUAG
 CREATE OR REPLACE VIEW sys.procedures AS SELECT object_id, name, schema_id, type, type_desc FROM sys.objects WHERE type = 'P';
 CREATE OR REPLACE VIEW sys.schemas AS SELECT 1 AS schema_id, 'dbo'::citext AS name;
 CREATE OR REPLACE VIEW sys.columns AS
-  SELECT a.attrelid::integer AS object_id, sys.tds_name(a.attname) AS name, a.attnum::integer AS column_id, a.atttypid::integer AS system_type_id,
+  SELECT a.attrelid::integer AS object_id, coalesce(n.name, a.attname)::citext AS name, a.attnum::integer AS column_id, a.atttypid::integer AS system_type_id,
          (NOT a.attnotnull) AS is_nullable, (a.attidentity <> '') AS is_identity, (a.attgenerated <> '') AS is_computed
-  FROM pg_attribute a JOIN pg_class c ON c.oid = a.attrelid
+  FROM pg_attribute a JOIN pg_class c ON c.oid = a.attrelid LEFT JOIN sys.tds_names n ON n.lname = a.attname
   WHERE c.relnamespace = 'public'::regnamespace AND a.attnum > 0 AND NOT a.attisdropped;
 CREATE OR REPLACE VIEW sys.indexes AS
-  SELECT i.indrelid::integer AS object_id, sys.tds_name(c.relname) AS name, i.indexrelid::integer AS index_id,
-         i.indisunique AS is_unique, i.indisprimary AS is_primary_key, 2 AS type, 'NONCLUSTERED'::citext AS type_desc, 1 AS data_space_id
-  FROM pg_index i JOIN pg_class c ON c.oid = i.indexrelid WHERE c.relnamespace = 'public'::regnamespace;
+  SELECT i.indrelid::integer AS object_id, coalesce(n.name, c.relname)::citext AS name, i.indexrelid::integer AS index_id,
+         i.indisunique AS is_unique, i.indisprimary AS is_primary_key, 2 AS type, 'NONCLUSTERED'::citext AS type_desc,
+         coalesce(si.data_space_id, st.data_space_id, (SELECT f.data_space_id FROM sys.tds_filegroups f WHERE f.is_default), 1) AS data_space_id
+  FROM pg_index i JOIN pg_class c ON c.oid = i.indexrelid LEFT JOIN sys.tds_names n ON n.lname = c.relname
+    JOIN pg_class t ON t.oid = i.indrelid LEFT JOIN sys.tds_spaces si ON si.lname = c.relname LEFT JOIN sys.tds_spaces st ON st.lname = t.relname
+  WHERE c.relnamespace = 'public'::regnamespace;
 CREATE OR REPLACE VIEW sys.index_columns AS
   SELECT i.indrelid::integer AS object_id, i.indexrelid::integer AS index_id, k.n::integer AS index_column_id, i.indkey[k.n - 1]::integer AS column_id,
          k.n::integer AS key_ordinal, false AS is_included_column
@@ -188,12 +243,55 @@ BEGIN
   EXECUTE format('SELECT max(%I) FROM %s', col, $1) INTO m;
   IF m IS NOT NULL THEN PERFORM setval(pg_get_serial_sequence($1, col), m); END IF;
 END $$;
+-- file groups and their files (ALTER DATABASE ADD FILEGROUP / MODIFY FILEGROUP ... DEFAULT / ADD FILE / MODIFY FILE), kept as
+-- the catalog shows them; no data is really placed. A table is in the file group its CREATE TABLE names (ON fg) or else the
+-- default group of that time; an index or key constraint in the group it names, or else its table's (sys.tds_spaces).
+CREATE OR REPLACE FUNCTION sys.tds_add_filegroup(fg text) RETURNS void LANGUAGE plpgsql AS $$
+BEGIN
+  IF EXISTS (SELECT 1 FROM sys.tds_filegroups WHERE name = fg) THEN
+    RAISE EXCEPTION 'The filegroup ''%'' already exists in this database.', fg USING ERRCODE = 'TD828';
+  END IF;
+  INSERT INTO sys.tds_filegroups (data_space_id, name) SELECT max(data_space_id) + 1, fg FROM sys.tds_filegroups;
+END $$;
+CREATE OR REPLACE FUNCTION sys.tds_filegroup_id(fg text) RETURNS integer LANGUAGE plpgsql AS $$
+DECLARE id integer;
+BEGIN
+  IF fg IS NULL OR lower(fg) = 'default' THEN RETURN (SELECT data_space_id FROM sys.tds_filegroups WHERE is_default); END IF;
+  SELECT data_space_id INTO id FROM sys.tds_filegroups WHERE name = fg;
+  IF id IS NULL THEN RAISE EXCEPTION 'Invalid filegroup ''%'' specified.', fg USING ERRCODE = 'TD921'; END IF;
+  RETURN id;
+END $$;
+CREATE OR REPLACE FUNCTION sys.tds_default_filegroup(fg text) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE id integer := sys.tds_filegroup_id(fg);
+BEGIN
+  UPDATE sys.tds_filegroups SET is_default = (data_space_id = id);
+END $$;
+-- size in KB; growth in KB, or in percent
+DROP FUNCTION IF EXISTS sys.tds_add_file(text, text, bigint, bigint, boolean, text);
+DROP FUNCTION IF EXISTS sys.tds_modify_file(text, bigint, bigint, boolean);
+CREATE OR REPLACE FUNCTION sys.tds_add_file(p_name text, p_physical text, p_size_kb bigint, p_growth bigint, p_percent boolean, p_fg text) RETURNS void LANGUAGE plpgsql AS $$
+BEGIN
+  INSERT INTO sys.tds_files SELECT coalesce(max(f.file_id), 2) + 1, sys.tds_filegroup_id(coalesce(p_fg, 'PRIMARY')), p_name, coalesce(p_physical, p_name),
+      coalesce(p_size_kb / 8, 128), coalesce(CASE WHEN p_percent THEN p_growth ELSE p_growth / 8 END, 8192), coalesce(p_percent, false)
+    FROM sys.tds_files f;
+END $$;
+CREATE OR REPLACE FUNCTION sys.tds_modify_file(p_name text, p_size_kb bigint, p_growth bigint, p_percent boolean) RETURNS void LANGUAGE plpgsql AS $$
+BEGIN
+  UPDATE sys.tds_files f SET size = coalesce(p_size_kb / 8, f.size), growth = coalesce(CASE WHEN p_percent THEN p_growth ELSE p_growth / 8 END, f.growth),
+      is_percent_growth = coalesce(p_percent, f.is_percent_growth)
+    WHERE f.name = p_name;
+END $$;
+-- a table (fg NULL: the default group) or an index placed in a file group
+CREATE OR REPLACE FUNCTION sys.tds_place(lname text, fg text) RETURNS void LANGUAGE sql AS
+  'INSERT INTO sys.tds_spaces VALUES ($1, sys.tds_filegroup_id($2)) ON CONFLICT (lname) DO UPDATE SET data_space_id = excluded.data_space_id';
 CREATE OR REPLACE VIEW sys.data_spaces AS
-  SELECT 1 AS data_space_id, 'PRIMARY'::citext AS name, 'FG'::citext AS type, 'ROWS_FILEGROUP'::citext AS type_desc, true AS is_default;
+  SELECT data_space_id, name, 'FG'::citext AS type, 'ROWS_FILEGROUP'::citext AS type_desc, is_default FROM sys.tds_filegroups;
 CREATE OR REPLACE VIEW sys.filegroups AS SELECT * FROM sys.data_spaces;
 CREATE OR REPLACE VIEW sys.database_files AS
   SELECT 1 AS file_id, 1 AS data_space_id, current_database()::citext AS name, (current_setting('data_directory') || '/base')::citext AS physical_name,
-         (pg_database_size(current_database()) / 8192)::integer AS size, 0 AS type, 'ROWS'::citext AS type_desc, 128 AS growth, false AS is_percent_growth, -1 AS max_size;
+         (pg_database_size(current_database()) / 8192)::integer AS size, 0 AS type, 'ROWS'::citext AS type_desc, 128 AS growth, false AS is_percent_growth, -1 AS max_size
+  UNION ALL
+  SELECT file_id, data_space_id, name, physical_name, size, 0, 'ROWS'::citext, growth, is_percent_growth, -1 FROM sys.tds_files;
 CREATE OR REPLACE VIEW sys.computed_columns AS
   SELECT a.attrelid::integer AS object_id, sys.tds_name(a.attname) AS name, a.attnum::integer AS column_id,
          pg_get_expr(d.adbin, d.adrelid)::citext AS definition, true AS is_persisted

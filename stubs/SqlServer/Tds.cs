@@ -93,6 +93,7 @@ namespace SqlServerStandIn
         public byte Prec, Scale;
         public byte[] Collation;
         public ushort Flags = 0x0009;                 // nullable, updateable unknown
+        public int UserType;                          // 80: timestamp (rowversion), which SqlClient reads as SqlDbType.Timestamp
         public byte TableNum;                         // browse mode (KeyInfo): 1-based table of the column
         public bool IsKey;
         public string BaseColumn;
@@ -395,7 +396,7 @@ namespace SqlServerStandIn
             W.Write((byte)0x81); W.Write((ushort)cols.Count);
             foreach (var c in cols)
             {
-                W.Write(0); W.Write(c.Flags);
+                W.Write(c.UserType); W.Write(c.Flags);
                 c.Write(W);
                 BVarChar(c.Name.Length > 128 ? c.Name.Substring(0, 128) : c.Name);
             }

@@ -68,7 +68,7 @@ namespace SqlServerStandIn
             var steps = new List<Step>();
             foreach (var batch in ((TSqlScript)frag).Batches)
                 foreach (var st in batch.Statements)
-                    steps.Add(new Translator { _t = frag.ScriptTokenStream }.Statement(st));
+                    steps.Add(Placed(st, new Translator { _t = frag.ScriptTokenStream }.Statement(st)));
             return steps;
         }
 
@@ -101,6 +101,20 @@ namespace SqlServerStandIn
                     if (si.IsOn) return new IgnoreStep();
                     Visit(si);
                     return new SqlStep { Sql = "SELECT sys.tds_reseed('" + Emit(si.Table).Replace("'", "''") + "')", Silent = true };
+                // file groups and files: kept for the catalog (sys.filegroups, sys.database_files), no data is placed
+                case AlterDatabaseAddFileGroupStatement afg:
+                    return new SqlStep { Sql = "SELECT sys.tds_add_filegroup(" + Lit(afg.FileGroup.Value) + ")", Silent = true };
+                case AlterDatabaseModifyFileGroupStatement mfg when mfg.MakeDefault:
+                    return new SqlStep { Sql = "SELECT sys.tds_default_filegroup(" + Lit(mfg.FileGroup.Value) + ")", Silent = true };
+                case AlterDatabaseAddFileStatement af when !af.IsLog:
+                    {
+                        var block7 = new BlockStep();
+                        foreach (var fd in af.FileDeclarations)
+                            block7.Steps.Add(new SqlStep { Sql = "SELECT sys.tds_add_file(" + FileArgs(fd, true) + ", " + (af.FileGroup == null ? "NULL" : Lit(af.FileGroup.Value)) + ")", Silent = true });
+                        return block7;
+                    }
+                case AlterDatabaseModifyFileStatement mf:
+                    return new SqlStep { Sql = "SELECT sys.tds_modify_file(" + FileArgs(mf.FileDeclaration, false) + ")", Silent = true };
                 case SetOnOffStatement _: case SetCommandStatement _: case SetTransactionIsolationLevelStatement _:
                 case PrintStatement _: case AlterDatabaseStatement _: case SetRowCountStatement _: case SetTextSizeStatement _:
                 case AlterTableConstraintModificationStatement _: case CheckpointStatement _:
@@ -239,7 +253,9 @@ namespace SqlServerStandIn
                         // SQL Server indexes a (schema bound) view, as the product does for unique keys that ignore NULLs;
                         // PostgreSQL can't: sys.tds_create_index puts such an index on the view's one base table
                         Walk(ci);
-                        return new SqlStep { Sql = "SELECT sys.tds_create_index(" + Lit(Emit(ci.OnName)) + ", " + Lit(Emit(ci)) + ")", Silent = true };
+                        var index = new SqlStep { Sql = "SELECT sys.tds_create_index(" + Lit(Emit(ci.OnName)) + ", " + Lit(Emit(ci)) + ")", Silent = true };
+                        Declared(ci, index);
+                        return index;
                     }
                 case DropIndexStatement di:
                     Walk(di);
@@ -267,7 +283,70 @@ namespace SqlServerStandIn
             return step;
         }
 
-        Step Sub(TSqlStatement st) => new Translator { _t = _t }.Statement(st);
+        Step Sub(TSqlStatement st) => Placed(st, new Translator { _t = _t }.Statement(st));
+
+        /// <summary>The arguments of sys.tds_add_file / tds_modify_file: name, (physical name,) size in KB, growth, growth in percent.</summary>
+        static string FileArgs(FileDeclaration fd, bool physical)
+        {
+            string Kb(Literal v, MemoryUnit u)
+            {
+                if (v == null || !decimal.TryParse(v.Value, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, out var n)) return "NULL";
+                var kb = u switch { MemoryUnit.Bytes => n / 1024, MemoryUnit.MB => n * 1024, MemoryUnit.GB => n * 1024 * 1024, MemoryUnit.TB => n * 1024 * 1024 * 1024, MemoryUnit.Percent => n, _ => u == MemoryUnit.Unspecified ? n * 1024 : n };
+                return ((long)kb).ToString(System.Globalization.CultureInfo.InvariantCulture);
+            }
+            var name = fd.Options.OfType<NameFileDeclarationOption>().FirstOrDefault(o => !o.IsNewName)?.LogicalFileName?.Value;
+            var file = fd.Options.OfType<FileNameFileDeclarationOption>().FirstOrDefault()?.OSFileName?.Value;
+            var size = fd.Options.OfType<SizeFileDeclarationOption>().FirstOrDefault();
+            var growth = fd.Options.OfType<FileGrowthFileDeclarationOption>().FirstOrDefault();
+            return (name == null ? "NULL" : Lit(name)) + (physical ? ", " + (file == null ? "NULL" : Lit(file)) : "")
+                + ", " + (size == null ? "NULL" : Kb(size.Size, size.Units)) + ", " + (growth == null ? "NULL" : Kb(growth.GrowthIncrement, growth.Units))
+                + ", " + (growth == null ? "NULL" : growth.Units == MemoryUnit.Percent ? "true" : "false");
+        }
+
+        /// <summary>Where CREATE TABLE puts a table (the file group it names or the default one) and a key or index
+        /// the file group it names (else it stays with its table): recorded for sys.indexes.data_space_id.</summary>
+        static Step Placed(TSqlStatement st, Step step)
+        {
+            var places = new List<string>();
+            void Place(string name, FileGroupOrPartitionScheme on, bool table)
+            {
+                if (name == null || name.StartsWith("#") || (on == null && !table)) return;
+                places.Add("SELECT sys.tds_place(" + Lit(PgName(name)) + ", " + (on?.Name?.Value == null ? "NULL" : Lit(on.Name.Value)) + ")");
+            }
+            void Keys(IEnumerable<ConstraintDefinition> constraints)
+            {
+                foreach (var u in constraints.OfType<UniqueConstraintDefinition>()) Place(u.ConstraintIdentifier?.Value, u.OnFileGroupOrPartitionScheme, false);
+            }
+            IEnumerable<ConstraintDefinition> All(TableDefinition d) =>
+                d.TableConstraints.Concat(d.ColumnDefinitions.SelectMany(c => c.Constraints));
+            switch (st)
+            {
+                case CreateTableStatement ct when ct.Definition != null:
+                    Place(ct.SchemaObjectName.BaseIdentifier.Value, ct.OnFileGroupOrPartitionScheme, true);
+                    Keys(All(ct.Definition));
+                    break;
+                case AlterTableAddTableElementStatement a:
+                    Keys(All(a.Definition));
+                    break;
+                case CreateIndexStatement ci:
+                    Place(ci.Name.Value, ci.OnFileGroupOrPartitionScheme, false);
+                    break;
+            }
+            if (places.Count == 0) return step;
+            var block = new BlockStep { Steps = { step } };
+            foreach (var p in places) block.Steps.Add(new SqlStep { Sql = p, Silent = true });
+            return block;
+        }
+
+        /// <summary>A name as PostgreSQL keeps it: lower case, cut to 63 bytes (SQL Server takes 128 characters).</summary>
+        public static string PgName(string name)
+        {
+            var l = name.ToLowerInvariant();
+            if (Encoding.UTF8.GetByteCount(l) <= 63) return l;
+            int n = l.Length;
+            while (Encoding.UTF8.GetByteCount(l.Substring(0, n)) > 63) n--;
+            return l.Substring(0, n);
+        }
 
         /// <summary>A computed column: PostgreSQL stores it as a generated column of the type its expression gives.</summary>
         static string Lit(string x) => "'" + x.Replace("'", "''") + "'";
@@ -399,7 +478,7 @@ namespace SqlServerStandIn
         /// <summary>Names that CREATE/ALTER statements declare, kept so results show them as declared.</summary>
         static void Declared(TSqlStatement st, SqlStep step)
         {
-            void Add(string n) { if (n != null) step.Names.Add(new KeyValuePair<string, string>(n.ToLowerInvariant(), n)); }
+            void Add(string n) { if (n != null) step.Names.Add(new KeyValuePair<string, string>(PgName(n), n)); }
             switch (st)
             {
                 case CreateTableStatement ct:
@@ -859,8 +938,10 @@ namespace SqlServerStandIn
                     case SqlDataTypeOption.DateTimeOffset: return "timestamptz";
                     case SqlDataTypeOption.UniqueIdentifier: return "uuid";
                     case SqlDataTypeOption.Binary: case SqlDataTypeOption.VarBinary: case SqlDataTypeOption.Image:
-                    case SqlDataTypeOption.Timestamp: case SqlDataTypeOption.Rowversion:
                         return "bytea";
+                    // a domain over bytea whose columns the server sets on insert and update (Setup.sql)
+                    case SqlDataTypeOption.Timestamp: case SqlDataTypeOption.Rowversion:
+                        return "rowversion";
                     default: return "citext";
                 }
             }

@@ -72,7 +72,7 @@ namespace Unique.Tests
                 RequiredByAdmin = true
             });
             MetadataDatabase.Execute(_db.Db.ConnectionString, "INSERT INTO SystemMetadataMain (MetadataCategory, MetadataKey, Caption, JSONStandard) VALUES (6, 'SiteList', 'Sites', '"
-                + "{\"TopRowCount\":50," + report.Serialize().Substring(1).Replace("'", "''") + "')");
+                + "{\"SavedRunCount\":50," + report.Serialize().Substring(1).Replace("'", "''") + "')");
 
             FullReportConfig config = MetadataCache.Instance.FetchReportConfigFromCache("SiteList");
 
@@ -82,7 +82,7 @@ namespace Unique.Tests
             Assert.Equal("Site", field.Field.Source.SchemaKey);
             Assert.Equal("Site_Name", field.Field.Definition.Name);
             Assert.True(field.RequiredByAdmin);
-            Assert.Contains("\"TopRowCount\":50", config.Standard.Serialize());
+            Assert.Contains("\"SavedRunCount\":50", config.Standard.Serialize());
             Assert.Null(MetadataCache.Instance.FetchReportConfigFromCache("NoSuchReport"));
         }
 

@@ -16,18 +16,18 @@ Partial Public Class AddModifyDisplayControl
     Public Class BeforeDropdownLoadedEventArgs
         Inherits System.ComponentModel.CancelEventArgs
         Public Sub New(ByVal p_columnKey As String)
-            ColumnKey = p_columnKey
+            ColumnName = p_columnKey
         End Sub
-        Public ReadOnly Property ColumnKey As String
+        Public ReadOnly Property ColumnName As String
     End Class
 
     Public Class AfterDropdownLoadedEventArgs
         Inherits EventArgs
         Public Sub New(ByVal p_columnKey As String, ByVal p_values As ValueList)
-            ColumnKey = p_columnKey
+            ColumnName = p_columnKey
             Values = p_values
         End Sub
-        Public ReadOnly Property ColumnKey As String
+        Public ReadOnly Property ColumnName As String
         Public ReadOnly Property Values As ValueList
     End Class
 
@@ -454,6 +454,11 @@ Partial Public Class AddModifyDisplayControl
         Return missing
     End Function
 
+    ''' <summary>Commits the edit in progress (the active cell's typed value) to the record, so a save or check sees it.</summary>
+    Public Sub UpdateActiveCell()
+        m_grid.UpdateData()
+    End Sub
+
     ''' <summary>Checks the record before a save: the required fields must have values. showErrors tells the user which are missing, after errorMessage when the caller gives one.</summary>
     Public Function ValidateAMCData(Optional ByVal showErrors As Boolean = True, Optional ByVal errorMessage As String = Nothing) As Boolean
         m_grid.UpdateData()
@@ -525,6 +530,14 @@ Partial Public Class AddModifyDisplayControl
 
     Public Sub LoadDropDown(ByVal cell As UltraGridCell, ByVal forceReload As Boolean)
         LoadDropDown(cell.Column.Key, forceReload)
+    End Sub
+
+    ''' <summary>Loads every drop-down list already loaded again from the record's DataSet (after its drop-down tables changed).</summary>
+    Public Sub RefreshDropdowns()
+        If m_grid.DisplayLayout.Bands.Count = 0 Then Exit Sub
+        For Each column As UltraGridColumn In m_grid.DisplayLayout.Bands(0).Columns
+            If column.ValueList IsNot Nothing Then LoadDropDown(column.Key, True)
+        Next
     End Sub
 
     ''' <summary>Drops a field's loaded drop-down list, so that the next LoadDropDown loads it again.</summary>

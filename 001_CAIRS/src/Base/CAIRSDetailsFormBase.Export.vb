@@ -82,6 +82,17 @@ Partial Public Class CAIRSDetailsFormBase
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Asks where to save an XML export, proposing defaultFileName (the same dialog the export
+    ''' manager shows); an empty string when the user cancelled.
+    ''' </summary>
+    Protected Function ExportToXML_GetFileNameFromUser(ByVal defaultFileName As String) As String
+        Using dlgSaveXML As New SaveFileDialog With {.AddExtension = True, .ValidateNames = True, .Title = "Select the location to save the XML file.", .OverwritePrompt = True, .DefaultExt = "XML", .CheckPathExists = True, .Filter = "XML File(*.XML)|*.XML", .FileName = defaultFileName}
+            If dlgSaveXML.ShowDialog(Me) = DialogResult.OK Then Return dlgSaveXML.FileName
+            Return String.Empty
+        End Using
+    End Function
+
     Friend Overridable Sub ExportToXML()
         Dim lstExport = GetExportObjectsOrTellUser()
         If lstExport Is Nothing Then Exit Sub

@@ -31,6 +31,8 @@ Partial Public Class CAIRSMenuForm
 
     ''' <summary>The menu item, the navigation control and the display option the form was opened with.</summary>
     Protected m_e As NewCAIRSMenuFormEventArgs
+    ''' <summary>The navigation control that opened the form (Nothing when opened directly).</summary>
+    Protected m_groupNavControl As GroupNavControl
     Private m_displayOptionForForm As Long
     Private ReadOnly m_menuActions As New Dictionary(Of String, ActionItem)
     Private ReadOnly m_views As New Dictionary(Of String, String)
@@ -45,7 +47,10 @@ Partial Public Class CAIRSMenuForm
     Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
         Me.New()
         m_e = e
-        If e IsNot Nothing Then m_displayOptionForForm = e.DisplayOptionForForm
+        If e IsNot Nothing Then
+            m_displayOptionForForm = e.DisplayOptionForForm
+            m_groupNavControl = e.NavControl
+        End If
     End Sub
 
 #End Region
@@ -71,10 +76,12 @@ Partial Public Class CAIRSMenuForm
 
     Public ReadOnly Property NavControl As GroupNavControl
         Get
-            If m_e Is Nothing Then Return Nothing
-            Return m_e.NavControl
+            Return m_groupNavControl
         End Get
     End Property
+
+    ''' <summary>The main window that hosts this form as an MDI child (set when the navigation control docks it).</summary>
+    Public Property DockingForm As Form
 
     ''' <summary>The actions this form lists, by action key, in the order they were set.</summary>
     Public ReadOnly Property MenuActions As Dictionary(Of String, ActionItem)
@@ -143,6 +150,68 @@ Partial Public Class CAIRSMenuForm
         Me.Focus()
     End Sub
 
+#Region "Focus and toggles of the menu panes (main window's keyboard commands)"
+
+    ''' <summary>The navigation panel of the navigation control that opened the form (Nothing when none).</summary>
+    Private ReadOnly Property NavPanel As Unique.CAIRS.WPF.Areas.Menu.MenuGroupNavControl
+        Get
+            If m_groupNavControl Is Nothing Then Return Nothing
+            Return m_groupNavControl.MenuGroupNavControl1
+        End Get
+    End Property
+
+    Public Sub FocusOnNavigation()
+        NavPanel?.FocusOnMenuNavigation()
+    End Sub
+
+    Public Sub FocusOnActionList()
+        NavPanel?.FocusOnActionList()
+    End Sub
+
+    Public Sub FocusOnViewList()
+        NavPanel?.FocusOnViewList()
+    End Sub
+
+    Public Sub ToggleActionList()
+        NavPanel?.ToggleActionList()
+    End Sub
+
+    Public Sub ToggleViewList()
+        NavPanel?.ToggleViewList()
+    End Sub
+
+    ''' <summary>The first control of this type on the form (searched through the child controls), Nothing when none.</summary>
+    Private Shared Function FindChildControl(ByVal parent As Control, ByVal controlType As Type) As Control
+        For Each child As Control In parent.Controls
+            If controlType.IsInstanceOfType(child) Then Return child
+            Dim found As Control = FindChildControl(child, controlType)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub FocusOnCustomReportList()
+        TryCast(FindChildControl(Me, GetType(ReportGridControl)), ReportGridControl)?.FocusOnCustomReportList()
+    End Sub
+
+    Public Sub FocusOnDefaultViewList()
+        TryCast(FindChildControl(Me, GetType(ReportGridControl)), ReportGridControl)?.FocusOnDefaultViewList()
+    End Sub
+
+    Public Sub ToggleGlobalReports()
+        TryCast(FindChildControl(Me, GetType(ReportGridControl)), ReportGridControl)?.ToggleGlobalReports()
+    End Sub
+
+    Public Sub ToggleCustomReports()
+        TryCast(FindChildControl(Me, GetType(ReportGridControl)), ReportGridControl)?.ToggleCustomReports()
+    End Sub
+
+    Public Sub ToggleDefaultViews()
+        TryCast(FindChildControl(Me, GetType(ReportGridControl)), ReportGridControl)?.ToggleDefaultViews()
+    End Sub
+
+#End Region
+
     ''' <summary>A view picked in the menu's view group is shown on this form.</summary>
     Private Sub MenuModel_ReportActionClicked(ByVal sender As Object, ByVal e As ReportActionArgs)
         If e.Action <> Unique.CAIRS.WPF.Areas.Reporting.Action.GenerateView OrElse e.View Is Nothing Then Exit Sub
@@ -190,10 +259,12 @@ Partial Public Class CAIRSMenuForm
 
     ''' <summary>
     ''' Lists this form's actions and views in the menu again: resetActions clears the action group
-    ''' first, resetViews the view group. The view group also shows the basic and simple views
-    ''' this form offers.
+    ''' first, resetViews the view group (by default the actions are listed anew, the views kept;
+    ''' DisplayEditOption False leaves the edit action out). The view group also shows the basic
+    ''' and simple views this form offers.
     ''' </summary>
-    Protected Sub SetActionsAndViews(ByVal resetActions As Boolean, ByVal resetViews As Boolean)
+    Protected Sub SetActionsAndViews(Optional ByVal resetActions As Boolean = True, Optional ByVal resetViews As Boolean = False, Optional ByVal DisplayEditOption As Boolean = True)
+        ShowEditAction = DisplayEditOption
         If resetActions Then m_menuActions.Clear()
         m_listingActions = True
         Try
@@ -211,6 +282,12 @@ Partial Public Class CAIRSMenuForm
             NavControl.SetViewsGroupNavBar(m_views.ToList, resetViews, selectedIndex, IncludeSimpleView, IncludeBasicView, m_lastSelectedView)
         End If
     End Sub
+
+    ''' <summary>
+    ''' Whether the form lists its edit (open record) action; the last SetActionsAndViews call sets
+    ''' it (DisplayEditOption), for the SetDefaultActions it runs.
+    ''' </summary>
+    Protected Property ShowEditAction As Boolean = True
 
     ''' <summary>Fills Views (and the menu's view group) by running SetViews.</summary>
     Public Sub DoInvokeSetViews()

@@ -275,13 +275,18 @@ Public Class CAIRSMenuListForm
     Public Overrides Sub SetDefaultActions()
         With m_Settings.ActionItems
             If AddSupported Then SetDefaultActions_Add(.InsertBegin)
-            SetDefaultActions_Add(.SelectRecord)
+            If ShowEditAction Then SetDefaultActions_Add(.SelectRecord)
             SetDefaultActions_Add(.Delete)
-            For Each group In .CustomActionGroups
-                If group.Group Is Nothing Then Continue For
-                SetAction(group.Group.PrimaryActionKey, True, group.ImageIndex, group.Group.CustomCaption)
-            Next
         End With
+        SetDefaultActions_AddCustomActionGroups()
+    End Sub
+
+    ''' <summary>The custom action groups of the settings (a form that sets its own actions adds them with this).</summary>
+    Protected Sub SetDefaultActions_AddCustomActionGroups()
+        For Each group In m_Settings.ActionItems.CustomActionGroups
+            If group.Group Is Nothing Then Continue For
+            SetAction(group.Group.PrimaryActionKey, True, group.ImageIndex, group.Group.CustomCaption)
+        Next
     End Sub
 
     Private Sub SetDefaultActions_Add(ByVal item As MenuListHelper.MenuActions.ActionItem)
@@ -358,6 +363,17 @@ Public Class CAIRSMenuListForm
 #End Region
 
 #Region "Records"
+
+    ''' <summary>
+    ''' Whether the menu metadata generator (FrmMetadataActionsMenu) makes a menu item of this list;
+    ''' a list that is no menu of its own turns it off.
+    ''' </summary>
+    Public Property ShouldGenerateMenuItem As Boolean = True
+
+    ''' <summary>How many rows are selected in the list's grid.</summary>
+    Protected Function SelectedRowsInGrid() As Integer
+        Return GetUltraGrid().Selected.Rows.Count
+    End Function
 
     ''' <summary>The row selected in the list (else the active row; Nothing when none).</summary>
     Protected Function SelectedRow() As UltraGridRow
@@ -472,6 +488,11 @@ Public Class CAIRSMenuListForm
     ''' <summary>Lets a list add what its delete action needs to the delete ModelState (GUID and DataSet are set) before it is sent.</summary>
     Protected Overridable Sub BeforeDeleteModelTransfer(ByVal modState As Unique.Utilities.ModelState)
     End Sub
+
+    ''' <summary>The delete of this list (ExecuteDeleteRecord) as the delegate an edit window deletes its record through.</summary>
+    Protected Function ExecuteDeleteAddressPointer() As FrmGenericEditDetails.DeleteRecordDelegate
+        Return AddressOf ExecuteDeleteRecord
+    End Function
 
     ''' <summary>Deletes a record by the key value of its row (SelectedPrimaryKeyValueInRow); a GUID key is deleted as above.</summary>
     Protected Overridable Overloads Function ExecuteDeleteRecord(ByVal recordValue As Object, ByVal ownerForm As Form, Optional ByVal showWarning As Boolean = True) As Boolean

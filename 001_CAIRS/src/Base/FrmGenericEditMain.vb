@@ -26,6 +26,9 @@ Partial Public Class FrmGenericEditMain
     Protected WithEvents m_frmDetails As FrmGenericEditDetails
     Protected m_frmHistory As FrmGenericEditDetails
     Protected m_detailRecordGUID As Guid
+    ''' <summary>The record the window's record was opened under (Guid.Empty: none), and whether the user may change that reference.</summary>
+    Protected m_parentRecordGuid As Guid
+    Protected m_allowEditParent As Boolean
     ''' <summary>Closing asks whether to save the changes (False: close without asking).</summary>
     Protected doesSaveChangesPrompt As Boolean = True
     Private m_closingAfterSave As Boolean
@@ -107,8 +110,68 @@ Partial Public Class FrmGenericEditMain
     ''' <summary>The schema key the window's field metadata and reports are kept under.</summary>
     Public Property PrimarySchemaMetadataKey As String
 
+    ''' <summary>The record as the details form loaded it (its model state's "DataSet"); Nothing before it loads.</summary>
+    Protected ReadOnly Property DataSetInModel As DataSet
+        Get
+            If m_frmDetails Is Nothing OrElse m_frmDetails.ModelState Is Nothing Then Return Nothing
+            Return m_frmDetails.DataSetInModel
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Saves a tab's form (a list of related records) when it has changes; False when its save
+    ''' failed, which stops the window's save.
+    ''' </summary>
+    Protected Function SaveStandardDataForm(ByVal frm As IStandardDataForm) As Boolean
+        If frm Is Nothing OrElse Not frm.HasChanges Then Return True
+        Return frm.SaveData()
+    End Function
+
+    ''' <summary>What the window calls back after a save (the list that opened it refreshes).</summary>
+    Protected ReadOnly Property CallbackAddress As Callback
+        Get
+            Return m_callBack
+        End Get
+    End Property
+
+    ''' <summary>The state (toggle) button a ribbon tool is, to read or set Checked; Nothing for another kind of tool.</summary>
+    Protected Function GetStateToolFromTool(ByVal tool As Infragistics.Win.UltraWinToolbars.ToolBase) As Infragistics.Win.UltraWinToolbars.StateButtonTool
+        Return TryCast(tool, Infragistics.Win.UltraWinToolbars.StateButtonTool)
+    End Function
+
+    ''' <summary>Enables or disables a tool of a ribbon group of the window.</summary>
+    Protected Sub EnableToolItemInGroup(ByVal groupName As String, ByVal toolKey As String, ByVal enable As Boolean)
+        ToolHelper.EnableToolItemInGroup(groupName, toolKey, enable)
+    End Sub
+
+    ''' <summary>Enables or disables a tool of the ribbon group of this name on every tab of the toolbars.</summary>
+    Protected Sub EnableToolItemInGroup(ByVal toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal groupName As String, ByVal toolKey As String, ByVal enable As Boolean)
+        If toolbarsManager Is Nothing OrElse toolbarsManager.Ribbon Is Nothing Then Exit Sub
+        For Each tab As Infragistics.Win.UltraWinToolbars.RibbonTab In toolbarsManager.Ribbon.Tabs
+            ToolHelper.EnableToolItemInGroup(tab, groupName, toolKey, enable)
+        Next
+    End Sub
+
+    ''' <summary>The report menu of the window's record (its favorites and reports), set by the window that opens it.</summary>
+    Public Property MenuReportViewModel As Unique.CAIRS.WPF.Areas.Reporting.ReportMenuViewModel
+
+    ''' <summary>
+    ''' A value the details form's model state holds (e.g. "DataSet", the record as loaded), for
+    ''' the forms shown inside this window; Nothing before the details are loaded.
+    ''' </summary>
+    Public Function FrmDetailsValueInModelState(ByVal key As String) As Object
+        If m_frmDetails Is Nothing OrElse m_frmDetails.ModelState Is Nothing Then Return Nothing
+        Return m_frmDetails.ModelState.HashTable(key)
+    End Function
+
     ''' <summary>The site of the record this window was opened under (set by the window that opens it).</summary>
     Public Property ParentSiteGUID As Guid
+
+    ''' <summary>
+    ''' The TDM to VoIP conversion this window builds a new VoIP set from (set by the conversion
+    ''' forms before the window opens; Nothing for an ordinary record).
+    ''' </summary>
+    Friend Property TdmToVoipDetails As Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.TdmToVoipBase
 
     ''' <summary>
     ''' The site chosen on the record being edited, for the records added under it (accounts,
@@ -149,9 +212,20 @@ Partial Public Class FrmGenericEditMain
     Private Function EnsureDetailsForm() As FrmGenericEditDetails
         If m_frmDetails Is Nothing OrElse m_frmDetails.IsDisposed Then
             m_frmDetails = CreateDetailsForm_AfterFormCreated(CreateDetailsForm())
+            ' A record edited for a work order takes the order's site, building and switch.
+            If m_frmDetails.amcDetails IsNot Nothing Then
+                m_frmDetails.amcDetails.WorkOrderInfo = WorkOrderInfo
+                m_frmDetails.amcDetails.WorkOrderNumber = WorkOrderNumber
+                m_frmDetails.amcDetails.WorkOrderGUID = WorkOrderGUID
+            End If
         End If
         Return m_frmDetails
     End Function
+
+    ''' <summary>The work order the record is edited for (set before ShowForm; handed to the details form).</summary>
+    Public Property WorkOrderInfo As Unique.CAIRS.Common.WorkOrderInfo
+    Public Property WorkOrderNumber As String
+    Public Property WorkOrderGUID As Guid
 
     ''' <summary>Opens a new record.</summary>
     Public Overridable Function ShowForm() As Boolean
@@ -169,6 +243,8 @@ Partial Public Class FrmGenericEditMain
     ''' </summary>
     Public Overridable Function ShowForm(ByVal detailRecordGuid As Guid, ByVal parentRecordGuid As Guid, ByVal parentFieldName As String, Optional ByVal allowEditParent As Boolean = False) As Boolean
         m_detailRecordGUID = detailRecordGuid
+        m_parentRecordGuid = parentRecordGuid
+        m_allowEditParent = allowEditParent
         If Not ShowForm_LoadData(detailRecordGuid, parentRecordGuid, parentFieldName, allowEditParent) Then
             Me.Close()
             Return False
@@ -235,6 +311,11 @@ Partial Public Class FrmGenericEditMain
         If m_frmDetails Is Nothing Then Exit Sub
         ShowSubForm(m_frmDetails)
         m_frmDetails.BringToFront()
+        ShowDetails_HighlightDefaultTool()
+    End Sub
+
+    ''' <summary>Checks the ribbon's details button (the view the window opens with).</summary>
+    Protected Sub ShowDetails_HighlightDefaultTool()
         Dim detailsKey As String = m_Toolbar.SettingsToolHelper.ViewDetailsStateToolKey
         If Not String.IsNullOrEmpty(detailsKey) Then m_Toolbar.UpdateToolCheckedValue(detailsKey)
     End Sub
@@ -271,7 +352,7 @@ Partial Public Class FrmGenericEditMain
     End Sub
 
     ''' <summary>True when the record has been saved; else the user is told to save it first.</summary>
-    Protected Function RecordExistsVerification() As Boolean
+    Protected Overridable Function RecordExistsVerification() As Boolean
         If m_frmDetails IsNot Nothing AndAlso Not m_frmDetails.IsNewRecord Then Return True
         DisplayMessage.ShowMessage("Please save the record first.", MsgBoxStyle.Information)
         Return False

@@ -16,6 +16,8 @@ Public Class FrmGenericListDetails
 
     ''' <summary>Raised when the form created the tree of its list (before it loads).</summary>
     Public Event TreeControllerCreated(ByVal treeController As UniqueGridTreeController)
+    ''' <summary>A row was added to the list's tree (the owner fills in e.g. the parent record's GUID).</summary>
+    Public Event AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs)
 
     Protected m_actionSet As UniqueActionSet
     Protected WithEvents m_treeController As UniqueGridTreeController
@@ -290,6 +292,10 @@ Public Class FrmGenericListDetails
         If Me.IsDisposed Then Exit Sub
         ReloadData()
         If CloseCallBackDelegate IsNot Nothing Then CloseCallBackDelegate.Invoke()
+    End Sub
+
+    Private Sub m_treeController_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
+        RaiseEvent AfterRowAdded(sender, e)
     End Sub
 
     Private Sub m_treeController_DoubleClickRow(ByVal sender As Object, ByVal e As UniqueGridTreeController.DoubleClickRowEventArgs) Handles m_treeController.DoubleClickRow

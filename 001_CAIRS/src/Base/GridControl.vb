@@ -42,6 +42,8 @@ Public Class GridControl
     Public Event AfterLoadData(ByVal sender As Object, ByVal e As EventArgs)
 
     Friend WithEvents uGrid As UltraGrid
+    ''' <summary>The load indicator, shown over the grid while a load runs (forms may hide it themselves).</summary>
+    Friend WithEvents RotatingCircle1 As Unique.CAIRS.UI.RotatingCircle
     Private m_dataset As DataSet
     Private m_originalModelState As Unique.Utilities.ModelState
     Private m_selectedTableIndex As Integer
@@ -60,6 +62,8 @@ Public Class GridControl
     Public Sub New()
         MyBase.New()
         uGrid = New UltraGrid With {.Name = "uGrid", .Dock = DockStyle.Fill}
+        RotatingCircle1 = New Unique.CAIRS.UI.RotatingCircle With {.Name = "RotatingCircle1", .Size = New Size(40, 40), .Anchor = AnchorStyles.None, .Visible = False}
+        Me.Controls.Add(RotatingCircle1)
         Me.Controls.Add(uGrid)
     End Sub
 
@@ -69,6 +73,14 @@ Public Class GridControl
     Public ReadOnly Property UltraGrid As UltraGrid
         Get
             Return uGrid
+        End Get
+    End Property
+
+    ''' <summary>The grid's active row (Nothing when none).</summary>
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden), System.ComponentModel.Browsable(False)>
+    Public ReadOnly Property ActiveRow As UltraGridRow
+        Get
+            Return uGrid.ActiveRow
         End Get
     End Property
 
@@ -416,10 +428,16 @@ Public Class GridControl
     Public Sub TurnOnWait() Implements Unique.Utilities.BaseClass.IWaitConfigCustom.TurnOnWait
         If SkipLoadIndicator Then Exit Sub
         Me.UseWaitCursor = True
+        RotatingCircle1.Location = New Point(Math.Max(0, (Me.ClientSize.Width - RotatingCircle1.Width) \ 2), Math.Max(0, (Me.ClientSize.Height - RotatingCircle1.Height) \ 2))
+        RotatingCircle1.Visible = True
+        RotatingCircle1.BringToFront()
+        RotatingCircle1.Active = True
     End Sub
 
     Public Sub TurnOffWait() Implements Unique.Utilities.BaseClass.IWaitConfigCustom.TurnOffWait
         Me.UseWaitCursor = False
+        RotatingCircle1.Active = False
+        RotatingCircle1.Visible = False
     End Sub
 
 #End Region

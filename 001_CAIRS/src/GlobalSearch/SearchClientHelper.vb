@@ -39,19 +39,19 @@ Public Class SearchClientHelper
     Private Sub DoMapClientData()
         SetClientData(SearchCategoryDefinition.CategoryKey.Site, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmSiteMain(Nothing, Nothing)))
         SetClientData(SearchCategoryDefinition.CategoryKey.Building, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBuildingMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.Location, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBasicOrganizationMain(Nothing, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.ConnectionGroup, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmConnectionGroupMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.Set, Function(srchRslt As SearchResult, isShowForm As Boolean) ConfiguredSetEditShowFunction(srchRslt, isShowForm))
-        SetClientData(SearchCategoryDefinition.CategoryKey.CellPhone, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmCellPhoneMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Organization, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBasicOrganizationMain(Nothing, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Connection, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmConnectionGroupMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Set_Device, Function(srchRslt As SearchResult, isShowForm As Boolean) ConfiguredSetEditShowFunction(srchRslt, isShowForm))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Cell_Phone, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmCellPhoneMain(Nothing, 0, Nothing)))
         SetClientData(SearchCategoryDefinition.CategoryKey.Circuit, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New Frm_SettingsCircuitMain(Nothing, 0, Nothing)))
         SetClientData(SearchCategoryDefinition.CategoryKey.Subscriber, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmSubscriberMain(Nothing, 0, Nothing)))
         ' SimpleWorkOrder and Repair share one form class. The Boolean argument, False here and
         ' True on the next line, is what tells them apart.
-        SetClientData(SearchCategoryDefinition.CategoryKey.SimpleWorkOrder, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmParent_WorkOrderMain(Nothing, False, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.Repair, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmParent_WorkOrderMain(Nothing, True, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Work_Order, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmParent_WorkOrderMain(Nothing, False, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Trouble_Ticket, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmParent_WorkOrderMain(Nothing, True, Nothing)))
         ' Product and Service share one form class. The menu item passed in the event args decides
         ' which one it opens as.
-        SetClientData(SearchCategoryDefinition.CategoryKey.Product, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmEquipmentAndServicesMain(Nothing, Nothing, New NewCAIRSMenuFormEventArgs With {
+        SetClientData(SearchCategoryDefinition.CategoryKey.Equipment, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmEquipmentAndServicesMain(Nothing, Nothing, New NewCAIRSMenuFormEventArgs With {
                 .MenuItem = Main.Menu.EquipmentMenuItem
             }, Nothing)))
         SetClientData(SearchCategoryDefinition.CategoryKey.Service, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmEquipmentAndServicesMain(Nothing, Nothing, New NewCAIRSMenuFormEventArgs With {
@@ -59,27 +59,27 @@ Public Class SearchClientHelper
             }, Nothing)))
         ' BillingAccount and BillingContact share one form class. Only the second argument
         ' differs: 1 for accounts and 0 for contacts.
-        SetClientData(SearchCategoryDefinition.CategoryKey.BillingAccount, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBillingAccountMain(Nothing, 1, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.BillingContact, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBillingAccountMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.AuthorizationCode, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmAuthCodeMain(Nothing, 0, Nothing, False)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Official_Account, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBillingAccountMain(Nothing, 1, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Unofficial_Account, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmBillingAccountMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Authorization_Code, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmAuthCodeMain(Nothing, 0, Nothing, False)))
         SetClientData(SearchCategoryDefinition.CategoryKey.Profile, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmProfileMain(Nothing, 0, Nothing)))
         SetClientData(SearchCategoryDefinition.CategoryKey.User, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmUserMain(Nothing, 0, Nothing)))
         ' Menu, action and view results carry keys in TagJson rather than a record GUID. They go
         ' through the Open methods instead of a record form.
-        SetClientData(SearchCategoryDefinition.CategoryKey.NavigationMenu, Function(srchRslt As SearchResult, isShowForm As Boolean) OpenMenu(srchRslt, isShowForm))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Menu, Function(srchRslt As SearchResult, isShowForm As Boolean) OpenMenu(srchRslt, isShowForm))
         SetClientData(SearchCategoryDefinition.CategoryKey.Action, Function(srchRslt As SearchResult, isShowForm As Boolean) OpenAction(srchRslt, isShowForm))
         SetClientData(SearchCategoryDefinition.CategoryKey.View, Function(srchRslt As SearchResult, isShowForm As Boolean) OpenView(srchRslt, isShowForm))
 
-        SetClientData(SearchCategoryDefinition.CategoryKey.PhoneBook, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmPhoneBookMain(Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Phone_Book, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmPhoneBookMain(Nothing)))
 
-        SetClientData(SearchCategoryDefinition.CategoryKey.SubscriberManager, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmSubscriberManagerMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.ResourceManager, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmResourceManagerMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.SupervisingManager, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmSupervisingManagerMain(Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Telephone_Control_Officer_Group, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmSubscriberManagerMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Resource_Manager_Group, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmResourceManagerMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Supervising_Manager, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmSupervisingManagerMain(Nothing)))
 
-        SetClientData(SearchCategoryDefinition.CategoryKey.IPPhone, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmCiscoPhoneMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.IPGateway, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmAS5300Main(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.IPSwitch, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New Frm_SwitchMain(Nothing, 0, Nothing)))
-        SetClientData(SearchCategoryDefinition.CategoryKey.DSN, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmDSNMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Cisco, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmCiscoPhoneMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.AS5300, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmAS5300Main(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.Switch, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New Frm_SwitchMain(Nothing, 0, Nothing)))
+        SetClientData(SearchCategoryDefinition.CategoryKey.DSN_Directory, Function(srchRslt As SearchResult, isShowForm As Boolean) GenericEditMainShowFunction(srchRslt, isShowForm, New FrmDSNMain(Nothing, 0, Nothing)))
     End Sub
 
     ''' <summary>

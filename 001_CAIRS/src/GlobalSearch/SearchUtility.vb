@@ -59,7 +59,7 @@ Public Class SearchUtility
 
             ' The stored path ends with a period. For example, a top-level Setup menu gets
             ' "Cairs.Net > Setup.".
-            AddSolrRecord(solrRecs, Guid.NewGuid.ToString(), mnu.Name, mnu.Description, GetConcatenatedPath(True, path, mnu.Name), Newtonsoft.Json.JsonConvert.SerializeObject(New MenuSearchTagObject() With {.MenuKey = mnu.Key}), SearchCategoryDefinition.CategoryKey.NavigationMenu)
+            AddSolrRecord(solrRecs, Guid.NewGuid.ToString(), mnu.Name, mnu.Description, GetConcatenatedPath(True, path, mnu.Name), Newtonsoft.Json.JsonConvert.SerializeObject(New MenuSearchTagObject() With {.MenuKey = mnu.Key}), SearchCategoryDefinition.CategoryKey.Menu)
             AddActionsAndViews(mnu, solrRecs, path)
 
             DoAddMenuItem(mnu.SubMenu, solrRecs, path & PATH_SEPARATOR & mnu.Name)
@@ -160,10 +160,10 @@ Public Class SearchUtility
         Dim solrRecord As New SolrRecord
 
         AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.Guid), guid)
-        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.Title), title)
-        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.Path), path)
-        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.Path), description)
-        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.Category), SearchCategoryDefinition.FnCategoryKey(category))
+        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.PrimarySearch), title)
+        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.SecondarySearch), path)
+        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.SecondarySearch), description)
+        AddSolrRecordField(solrRecord, SolrConstants.Fn(SolrConstants.Fields.SolrCategory), SearchCategoryDefinition.FnCategoryKey(category))
         solrRecord.TagJson = tagJson
 
         solrRecs.Add(solrRecord)

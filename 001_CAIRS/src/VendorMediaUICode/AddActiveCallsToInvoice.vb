@@ -25,7 +25,7 @@ Public Class AddActiveCallsToInvoice
     Private Sub OnAddActiveCallsCompleted()
         If m_frmProgress IsNot Nothing Then
             m_frmProgress.EndProgress()
-            ObjectHelper.DisposeExistingObject(m_frmProgress)
+            Unique.Utilities.ObjectHelper.DisposeExistingObject(m_frmProgress)
             m_frmProgress = Nothing
         End If
         RaiseEvent AddActiveCallsCompleted(Me, EventArgs.Empty)

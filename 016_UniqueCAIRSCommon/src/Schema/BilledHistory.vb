@@ -76,6 +76,9 @@ Partial Public Class BilledHistory
         Dim dbfTotalCall As DBField = New DBField(TableName, Fields.Total_Call_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total nonreimbursable and reimbursable call charges for this bill.")
         dbfTotalCall.Formula = "(isnull([" + Fields.Non_Mission_Funded_Call_Charge.ToString + "],(0))+isnull([" + Fields.Mission_Funded_Call_Charge.ToString + "],(0))) "
         m_DbFields.Add(dbfTotalCall)
+        m_DbFields.Add(New DBField(TableName, Fields.BilledSubscriberCharges.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total charges billed to the subscribers of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.BilledMemo1.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the first memo amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.BilledMemo2.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the second memo amount of this bill."))
 
         Return m_DbFields
     End Function
@@ -174,6 +177,9 @@ Partial Public Class BilledHistory
         Total_OneTime_Charge
         Total_Recurring_Charge
         Total_Call_Charge
+        BilledSubscriberCharges
+        BilledMemo1
+        BilledMemo2
     End Enum
 
 

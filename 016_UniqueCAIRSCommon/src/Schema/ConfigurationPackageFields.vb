@@ -428,6 +428,14 @@ Namespace Schema
             Visibility
             Configuration_Package_Guid
         End Enum
+
+        ''' <summary>
+        ''' The values of the Visibility column: 0 gives an editable field and any other shown value a
+        ''' read-only one; Hidden (2, the hidden state of BaseDisplayCustomization.Visibility) is not shown.
+        ''' </summary>
+        Public Enum Availability As Byte
+            Hidden = 2
+        End Enum
     End Class
 
 

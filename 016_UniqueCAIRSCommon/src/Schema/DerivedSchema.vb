@@ -32,6 +32,15 @@ Namespace Schema
             In_Process
             Process_Script_Name
             Requested_By_User
+            SwitchGuid
+            DateFinished
+            DateScheduled
+            DateStarted
+            ErrorMessage
+            Status
+            ActionInQueue
+            SwitchScript
+            AddWho
         End Enum
 
 #End Region
@@ -67,6 +76,16 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableOrViewName, Fields.In_Process.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.NoDefault, , , , "True if a script Is in process for this instance.  False otherwise.", False))
             m_DbFields.Add(New DBField(TableOrViewName, Fields.Process_Script_Name.ToString, False, GetType(System.String), 0, DbFieldDefault.NoDefault, , , , "The name of the script being processed.", False))
             m_DbFields.Add(New DBField(TableOrViewName, Fields.Requested_By_User.ToString, False, GetType(System.String), 0, DbFieldDefault.NoDefault, , , , "The user who initiated the current request.", False))
+            ' The refresh row of the switch (SwitchRefresh) and the request it has queued.
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.SwitchGuid.ToString, False, GetType(System.Guid), 0, DbFieldDefault.NoDefault, , , , "The switch refreshed.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.DateFinished.ToString, False, GetType(System.DateTime), 0, DbFieldDefault.NoDefault, , , , "When the refresh finished.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.DateScheduled.ToString, False, GetType(System.DateTime), 0, DbFieldDefault.NoDefault, , , , "When the refresh was scheduled.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.DateStarted.ToString, False, GetType(System.DateTime), 0, DbFieldDefault.NoDefault, , , , "When the refresh started.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.ErrorMessage.ToString, False, GetType(System.String), 0, DbFieldDefault.NoDefault, , , , "The error the refresh ended with.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.Status.ToString, False, GetType(System.String), 0, DbFieldDefault.NoDefault, , , , "The status of the refresh.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.ActionInQueue.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.NoDefault, , , , "True if a request is queued for the switch.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.SwitchScript.ToString, False, GetType(System.String), 0, DbFieldDefault.NoDefault, , , , "The script of the queued request.", False))
+            m_DbFields.Add(New DBField(TableOrViewName, Fields.AddWho.ToString, False, GetType(System.String), 0, DbFieldDefault.NoDefault, , , , "The user who queued the request.", False))
             Return m_DbFields
         End Function
 

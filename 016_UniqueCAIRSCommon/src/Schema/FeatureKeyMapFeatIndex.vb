@@ -27,6 +27,7 @@ Namespace Schema
             Group_Number
             Ignore_On_Install
             Addon_Number
+            SoftwareLoadGUID
         End Enum
 
 
@@ -71,6 +72,8 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Ignore_On_Install.ToString, True, GetType(System.Boolean), 0, Utilities.DbFieldDefault.DefaultValue,,,, "", False,,,,))
             ' Addon_Number is a Byte with a default value, so values run from 0 to 255.
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Addon_Number.ToString, False, GetType(System.Byte), 0, Utilities.DbFieldDefault.DefaultValue,,,, "Tracks if feature exists on an addon.", False,,,,))
+            ' The software load the mapping belongs to; the switch sync matches mappings by it.
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.SoftwareLoadGUID.ToString, False, GetType(System.Guid), 0, ,,,, "The software load of the feature key mapping.", False,,,,))
 
             Return m_DbFields
         End Function

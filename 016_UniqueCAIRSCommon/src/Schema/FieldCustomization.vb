@@ -51,7 +51,7 @@ Namespace Schema
   Private Function GetFields() As DBFieldCollection
     m_DbFields = New DBFieldCollection
 
-    m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid)))
+    m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
     ' Required. Together with Table_Name it forms the unique key added in CreateTableConstraints.
     m_DbFields.Add(New DBField(TableName, Fields.Original_Field_Name.ToString, True, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Original Field Name for Field Customization."))
     m_DbFields.Add(New DBField(TableName, Fields.Table_Name.ToString, True, GetType(String), 256, DbFieldDefault.AllowBlank, Nothing, p_fieldDescription:="Provides the Table Name for Field Customization."))

@@ -16,6 +16,7 @@ Namespace Schema
             Preapproved = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Preapproved
             Cancelled = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Cancelled
             Waiting_For_TCO_Approval = Global.Unique.DTO.Table.WorkProjectApproval.ApprovalStatus.Waiting_For_TCO_Approval
+            Undefined = 6
         End Enum
     End Class
 End Namespace

@@ -485,6 +485,8 @@ Namespace Schema
         'Additional fields for this Table
         Public Enum AdditionalFields
             UserGUID
+            ''' <summary>The display category of the field (empty for none); the client saves it blank.</summary>
+            DisplayCategory
         End Enum
 
         Default Public ReadOnly Property AdditionalDBFieldItem(ByVal WhichField As AdditionalFields) As DBField
@@ -523,6 +525,7 @@ Namespace Schema
 
             'Add table Specific Fields
             m_DbFields.Insert(0, New DBField(Me.TableName, AdditionalFields.UserGUID.ToString(), True, GetType(Guid), 0))
+            m_DbFields.Add(New DBField(Me.TableName, AdditionalFields.DisplayCategory.ToString(), False, GetType(String), 100))
 
             Return m_DbFields
         End Function

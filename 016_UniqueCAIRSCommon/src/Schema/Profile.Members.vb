@@ -5,7 +5,7 @@
 
 Namespace Schema
     Partial Class Profile
-        Public Const TblName As String = "Profile"
+        Public Const TblName As String = "Profile_Main"
         Private m_DbFields As DBFieldCollection
     End Class
 End Namespace

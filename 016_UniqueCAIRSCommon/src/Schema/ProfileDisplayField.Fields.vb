@@ -7,6 +7,8 @@ Namespace Schema
     Partial Class ProfileDisplayField
         Public Enum AdditionalFields
             ProfileGUID
+            ''' <summary>The display category of the field (empty for none); the client saves it blank.</summary>
+            DisplayCategory
         End Enum
     End Class
 End Namespace

@@ -49,6 +49,7 @@ Namespace Schema
                                               Nothing,
                                               Utilities.DBField.SqlAggregateType.None,
                                               "The profile associated with this custom display record."))
+            m_DbFields.Add(New Utilities.DBField(Me.TableName, ProfileDisplayField.AdditionalFields.DisplayCategory.ToString, False, GetType(String), 100))
             Return m_DbFields
         End Function
 

@@ -35,6 +35,12 @@ Partial Public Class ReportConfigurationMain
 
         OfflineReportPath
 
+        ''' <summary>The account type (Schema.BillingAccount.Account_Type) of a billing report setup (the official/unofficial setup menus).</summary>
+        CpaNpa
+
+        ''' <summary>The account type (Schema.BillingAccount.Account_Type) of a combined report setup (the combined official/unofficial menus).</summary>
+        DisplayOption
+
     End Enum
 
 #End Region '/Fields
@@ -95,6 +101,10 @@ Partial Public Class ReportConfigurationMain
         Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Report_Separation_Option.ToString, True, GetType(Byte), , , , , , "Determines how the data for the report is categorized when the report is generated.", False, DropdownForReportSeparation))
 
         Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Generate_For_Portal.ToString, True, GetType(Boolean), , , , , , "Determines whether or not this report gets generated as a file for Subscriber Portal.", , Nothing))
+
+        Me.m_DbFields.Add(New DBField(Me.TableName, Fields.CpaNpa.ToString, False, GetType(Byte), , , , , , "The account type of the accounts this report setup is for (official or unofficial setup).", , Nothing))
+
+        Me.m_DbFields.Add(New DBField(Me.TableName, Fields.DisplayOption.ToString, False, GetType(Byte), , , , , , "The account type of the accounts this combined report setup is for.", , Nothing))
 
         Return Me.m_DbFields
     End Function

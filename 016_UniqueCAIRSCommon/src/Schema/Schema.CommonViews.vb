@@ -317,6 +317,11 @@ Partial Public Class View
                 ' The alias written here must match the TCOGuidResolved name that GetFields adds,
                 ' since ViewFieldItem looks fields up by that name.
                 AddTCOGuidResolved(sb, FnAdditional(AdditionalFields.TCOGuidResolved), schOrgTCO)
+                ' The organization's TCO association row the resolved TCO comes from.
+                sb.Append(",")
+                sb.Append(schOrgTCO.Fn(OrgTCOAssoc.Fields.GUID, True))
+                sb.Append(" as ")
+                sb.Append(FnAdditional(AdditionalFields.SubscriberManagerAssocGuid))
                 sb.Append(FROM)
                 ' Left join on OrganizationGUID keeps subscribers with no organization TCO
                 ' association; TCOGuidResolved is then null. An organization with several
@@ -376,6 +381,8 @@ Partial Public Class View
 
             m_DbFields.Add(
                 schOrgTCO(OrgTCOAssoc.Fields.TCOGUID), AdditionalFields.TCOGuidResolved.ToString)
+            m_DbFields.Add(
+                schOrgTCO(OrgTCOAssoc.Fields.GUID), AdditionalFields.SubscriberManagerAssocGuid.ToString)
 
             Return m_DbFields
         End Function
@@ -415,6 +422,7 @@ Partial Public Class View
 
         Public Enum AdditionalFields
             TCOGuidResolved
+            SubscriberManagerAssocGuid
         End Enum
     End Class
 

@@ -34,6 +34,22 @@ Namespace Global.Unique.Framework.Switches.Model
             End Get
         End Property
 
+        ''' <summary>The button type shown under this caption (as the lists show them); Nothing when none is.</summary>
+        Public Shared Function TryGetButtonType(ByVal caption As String) As SetTypeButtonModel
+            Return s_list.FirstOrDefault(Function(m) String.Equals(m.Caption, caption, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        ''' <summary>
+        ''' The button type of a stored code; Nothing for no code or an unknown one, unless
+        ''' throwIfNotFound, which then throws.
+        ''' </summary>
+        Public Shared Function TryGetButtonType(ByVal code As Byte?, ByVal throwIfNotFound As Boolean) As SetTypeButtonModel
+            Dim found As SetTypeButtonModel = Nothing
+            If code.HasValue Then found = s_list.FirstOrDefault(Function(m) CByte(m.ButtonType) = code.Value)
+            If found Is Nothing AndAlso throwIfNotFound Then Throw New ArgumentException("Unknown set type button type: " & If(code.HasValue, code.Value.ToString(), "(none)"))
+            Return found
+        End Function
+
         Private Shared Function BuildList() As List(Of SetTypeButtonModel)
             Dim result As New List(Of SetTypeButtonModel)
             For Each value As ButtonType In [Enum].GetValues(GetType(ButtonType))

@@ -87,6 +87,12 @@ Namespace Schema
             ActiveDirEntry
             Job_Description
             CommandingOfficerGUID
+            SubDomainGuid
+            SubPriorityGUID
+            SubSupportRmGUID
+            NetworkServiceId
+            OrgName
+            AccountNumber
         End Enum
 
         Private m_DbFields As DBFieldCollection
@@ -145,6 +151,15 @@ Namespace Schema
 
             m_DbFields.Add(New DBField(TableName, Fields.CommandingOfficerGUID.ToString, False, GetType(Guid), , ,
                                       CommandingOfficer.GUIDRelationship, , , "Reference to the commanding officer for this subscriber."))
+
+            ' Imported subscriber values (SD 17100): the import drops their dropdowns again in Subscribers.DoInsertBegin.
+            m_DbFields.Add(New DBField(TableName, Fields.SubDomainGuid.ToString, False, GetType(Guid), , , , , , "Sub-domain of the subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.SubPriorityGUID.ToString, False, GetType(Guid), , , , , , "Priority of the subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.SubSupportRmGUID.ToString, False, GetType(Guid), , , , , , "Support resource manager of the subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.NetworkServiceId.ToString, False, GetType(Guid), , , , , , "Network service of the subscriber."))
+            ' Organization name and account number the managed-subscriber lists sort by.
+            m_DbFields.Add(New DBField(TableName, Fields.OrgName.ToString, False, GetType(String), 100, , , , , "Organization name of the subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.AccountNumber.ToString, False, GetType(String), 70, , , , , "Account number of the subscriber."))
 
             ' Required, and the zero default means a row saved without a value is Administrator,
             ' the first Account_Type member.

@@ -74,6 +74,9 @@ Namespace Schema
             Switch_Misc_Date_3
             Switch_Misc_Date_4
             Switch_Misc_Date_5
+            User_Name
+            Password
+            SwitchLoginPrompt
         End Enum
 
         Private Function GetFields() As DBFieldCollection
@@ -105,6 +108,10 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Allow_Duplicate_Directory_Line.ToString, False, GetType(Boolean), 0))
             m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), 0, , , , , "Allows notes describing information relating to the switch."))
             m_DbFields.Add(New DBField(TableName, Fields.Install_Date.ToString, False, GetType(DateTime), 0, , , , , "Provides the Switch Install Date."))
+            ' The login the switch list hands to the switch connection.
+            m_DbFields.Add(New DBField(TableName, Fields.User_Name.ToString, False, GetType(String), 50, , , , , "Provides the user name for logging in to the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.Password.ToString, False, GetType(String), 250, , , , , "Provides the password for logging in to the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchLoginPrompt.ToString, False, GetType(String), 50, , , , , "Provides the login prompt the switch shows."))
             m_DbFields.Add(New DBField(TableName, Fields.ResourceManagerGUID.ToString, False, GetType(Guid), 0, , ResourceManagerMain.GUIDRelationship("Resource_Manager"), , , _
                                        "Identifies the resource manager responsible for the billing of calls from this switch."))
             m_DbFields.Add(New DBField(TableName, Fields.Port_HASU_Summary_Prefix_Length.ToString, False, GetType(Byte), 0, , , , , "The number or characters in the Port to include to get the Port Prefix for a HASU summary report."))

@@ -168,6 +168,22 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Port_Name.ToString, True, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Port name for the main listed Number"))
             ' No length is given here, unlike the other string columns.
             m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Tracks reasons why data is out of sync."))
+            ' Switch-side values of the hunt group that the EWSD sync reads, writes back and logs.
+            m_DbFields.Add(New DBField(TableName, Fields.HuntGroupNumber.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Number of the Hunt Group in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.AdviceOfSwitchUpdates.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Advice of switch updates setting of the Hunt Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.Status.ToString, False, GetType(String), 255, DbFieldDefault.MagicDefault, p_fieldDescription:="Status of the Hunt Group in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SyncedSuccessfully.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Set when the row was synced into Cairs."))
+            m_DbFields.Add(New DBField(TableName, Fields.DirHuntGroupGUID.ToString, False, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="The Cairs hunt group record this row matches."))
+            m_DbFields.Add(New DBField(TableName, Fields.Imported.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Set when the row was imported into Cairs."))
+            m_DbFields.Add(New DBField(TableName, Fields.SyncTableUniqueItemGUID.ToString, False, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="The sync table item this row belongs to."))
+            m_DbFields.Add(New DBField(TableName, Fields.HuntGroupParent.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Parent of the Hunt Group in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchHuntGroup.ToString, False, GetType(Int32), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Hunt Group number used by the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.Partial.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="Set when only part of the Hunt Group matches Cairs."))
+            m_DbFields.Add(New DBField(TableName, Fields.HGID.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Hunt Group identifier in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.Extension.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Extension of the Hunt Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.IncomingPassword.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Incoming password of the Hunt Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.OrgName.ToString, False, GetType(String), 100, DbFieldDefault.MagicDefault, p_fieldDescription:="Organization name of the Hunt Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.OrgNum.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Organization number of the Hunt Group."))
 
 
             Return m_DbFields
@@ -219,6 +235,21 @@ Namespace Schema
             Directory_Number
             Port_Name
             Notes
+            HuntGroupNumber
+            AdviceOfSwitchUpdates
+            Status
+            SyncedSuccessfully
+            DirHuntGroupGUID
+            Imported
+            SyncTableUniqueItemGUID
+            HuntGroupParent
+            SwitchHuntGroup
+            [Partial]
+            HGID
+            Extension
+            IncomingPassword
+            OrgName
+            OrgNum
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

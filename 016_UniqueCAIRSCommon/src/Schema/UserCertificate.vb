@@ -75,6 +75,7 @@ Namespace Schema
             File_Attachment_Permission
             Note_Permission
             Note_Category_Permission
+            Disabled
         End Enum
 
 
@@ -120,6 +121,7 @@ Namespace Schema
                                             New Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.User.NotePermission))))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Note_Category_Permission.ToString, False, GetType(System.Byte), , DbFieldDefault.DefaultConstraint, , , , "Determines the level of permission the user has to note categories.", , _
                                             New Utilities.DBField.DropdownManagerClass(GetType(Unique.DTO.Table.User.NoteCategoryPermission))))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Disabled.ToString, False, GetType(System.Boolean), , DbFieldDefault.DATA, , , , "The current user is not allowed access to the system if True."))
 
             Return m_DbFields
         End Function

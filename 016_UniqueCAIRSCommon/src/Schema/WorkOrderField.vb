@@ -31,6 +31,8 @@ Namespace Schema
       ExtendedValue
       IsOptional
       IsComponent
+      Active
+      Deleted
     End Enum
 
     Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
@@ -55,6 +57,8 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.ExtendedValue.ToString, False, GetType(String), , , , , , "Provides the Extended Value for the Work Order Field."))
       m_DbFields.Add(New DBField(TableName, Fields.IsOptional.ToString, True, GetType(Boolean), , , , , , "Indicates that this item is not required to complete the Work Order."))
       m_DbFields.Add(New DBField(TableName, Fields.IsComponent.ToString, False, GetType(Boolean), , , , , , "Provides the Is Component for the Work Order Field."))
+      m_DbFields.Add(New DBField(TableName, Fields.Active.ToString, False, GetType(Boolean), , , , , , "Indicates whether the Work Order Field is active."))
+      m_DbFields.Add(New DBField(TableName, Fields.Deleted.ToString, False, GetType(Boolean), , , , , , "Indicates that the Work Order Field was deleted."))
 
       Return m_DbFields
 

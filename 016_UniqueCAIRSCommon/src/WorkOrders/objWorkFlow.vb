@@ -1100,6 +1100,9 @@ End Class
         Hardware = 10
         Standard_Set_Device = 11
         Bulk_Import_Project = 12
+        HGs = 13
+        SBCServers = 14
+        VMBox = 15
     End Enum
 
 End Class

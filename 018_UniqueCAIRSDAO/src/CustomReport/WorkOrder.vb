@@ -253,7 +253,7 @@ Friend Class WorkOrder
     Private Sub GatherReportData_Notes()
 
         ' Absent when the template does not include notes.
-        Dim tblDest As Data.Table = OrderReport.GetRelatedTable_WorkOrderNotes(Me.CurrentOrderRow.Table, MissingTableAction.DoNothing)
+        Dim tblDest As Data.Table = OrderReport.GetRelatedTable_WorkOrderNotes(Me.CurrentOrderRow.Table, MissingTableAction.ReturnNothing)
         If tblDest Is Nothing Then Return
 
         Dim objFillTable As New FillTableManager(tblDest, Me.Base, Me.CurrentOrderRow)
@@ -273,7 +273,7 @@ Friend Class WorkOrder
 
         ' Without a billed assignment table in the template, neither the order nor its components
         ' are searched.
-        Dim tblBilledAssn As Data.Table = OrderReport.GetRelatedTable_BilledAssnTable(tblBill, MissingTableAction.DoNothing)
+        Dim tblBilledAssn As Data.Table = OrderReport.GetRelatedTable_BilledAssnTable(tblBill, MissingTableAction.ReturnNothing)
         If tblBilledAssn Is Nothing Then Return
 
         '4A) BilledAssignment and RelatedData - For Order
@@ -395,7 +395,7 @@ Friend Class WorkOrder
         Dim orderGuid As Guid = Me.GetOrderGUID(Me.CurrentOrderRow)
 
         ' Reads every related record row of the current order, all component types together.
-        Dim srchGuid As New Search.Item(orderGuidField, Search.Operator.EqualTo, orderGuid, DbType.Guid)
+        Dim srchGuid As New Search.Item(orderGuidField, Search.Operative.Equal, orderGuid, DbType.Guid)
         Dim relatedTable As DataTable = Me.Base.DoSelectWithoutDisplay(sch.TableName, srchGuid, False)
         Dim relatedRecords As New Common.Helpers.Table.WorkOrder.RelatedRecords(sch, relatedTable)
         Return relatedRecords
@@ -428,9 +428,9 @@ Friend Class WorkOrder
             Dim relatedRecordDetail As OrderModelRecordDetail = GetRelatedRecordDetail(relateValue)
 
             Select Case relateValue.ComponentType
-                Case Common.WorkOrders.woDataComponents.componentType.CellPhone
+                Case Common.WorkOrders.woDataComponents.componentType.Cell_Phone
                     LoadCellPhoneDetail(relatedRecordDetail)
-                Case Common.WorkOrders.woDataComponents.componentType.SetDevice
+                Case Common.WorkOrders.woDataComponents.componentType.Set_Device
                     LoadSetDeviceDetail(relatedRecordDetail)
                 Case Common.WorkOrders.woDataComponents.componentType.CiscoSet
                     LoadCiscoDetail(relatedRecordDetail)
@@ -689,7 +689,7 @@ Friend Class WorkOrder
     ''' </summary>
     Private Function IsBillByNumberComponentType(compType As Common.WorkOrders.woDataComponents.componentType) As Boolean
         Select Case compType
-            Case Common.WorkOrders.woDataComponents.componentType.AS5300Set, Common.WorkOrders.woDataComponents.componentType.CellPhone, Common.WorkOrders.woDataComponents.componentType.CiscoSet, Common.WorkOrders.woDataComponents.componentType.SetDevice
+            Case Common.WorkOrders.woDataComponents.componentType.AS5300Set, Common.WorkOrders.woDataComponents.componentType.Cell_Phone, Common.WorkOrders.woDataComponents.componentType.CiscoSet, Common.WorkOrders.woDataComponents.componentType.Set_Device
                 Return True
         End Select
         Return False
@@ -715,13 +715,13 @@ Friend Class WorkOrder
     Private Function GatherReportData__OrderRelatedRecord_GetRelatedData_ComponentRecord(trBilledAssn As Data.Row, relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass, hsConnectivityLoaded As HashSet(Of Guid)) As Boolean
         Select Case relateValue.ComponentType
 
-            Case Common.WorkOrders.woDataComponents.componentType.Accounting
+            Case Common.WorkOrders.woDataComponents.componentType.Account
                 GatherReportData__OrderRelatedRecord_GetRelatedData_Account(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.AuthCode
+            Case Common.WorkOrders.woDataComponents.componentType.Auth_Code
                 GatherReportData__OrderRelatedRecord_GetRelatedData_AuthCode(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.CellPhone
+            Case Common.WorkOrders.woDataComponents.componentType.Cell_Phone
                 GatherReportData__OrderRelatedRecord_GetRelatedData_CellPhone(trBilledAssn, relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.Circuit
@@ -730,7 +730,7 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.General
                 GatherReportData__OrderRelatedRecord_GetRelatedData_General(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.SetDevice
+            Case Common.WorkOrders.woDataComponents.componentType.Set_Device
                 GatherReportData__OrderRelatedRecord_GetRelatedData_SetDevice(trBilledAssn, relateValue, hsConnectivityLoaded)
 
             Case Common.WorkOrders.woDataComponents.componentType.Subscriber
@@ -739,10 +739,10 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.Hardware
                 GatherReportData__OrderRelatedRecord_GetRelatedData_Hardware(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.StandardSetDevice
+            Case Common.WorkOrders.woDataComponents.componentType.Standard_Set_Device
                 GatherReportData__OrderRelatedRecord_GetRelatedData_StandardSetDevice(trBilledAssn, relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.BulkImportProject
+            Case Common.WorkOrders.woDataComponents.componentType.Bulk_Import_Project
                 GatherReportData__OrderRelatedRecord_GetRelatedData_BulkImportProject(trBilledAssn, relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.CiscoSet
@@ -751,7 +751,7 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.AS5300Set
                 GatherReportData__OrderRelatedRecord_GetRelatedData_AS5300Phone(trBilledAssn, relateValue, hsConnectivityLoaded)
 
-            Case Common.WorkOrders.woDataComponents.componentType.LandRadio
+            Case Common.WorkOrders.woDataComponents.componentType.Land_Radio
                 GatherReportData__OrderRelatedRecord_GetRelatedData_LandRadio(trBilledAssn, relateValue)
 
             Case Else
@@ -763,7 +763,7 @@ Friend Class WorkOrder
     End Function
 
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_LandRadio(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tblLandRadio As Data.Table = OrderReport.GetRelatedTable_LandRadio(OrderTable, MissingTableAction.DoNothing)
+        Dim tblLandRadio As Data.Table = OrderReport.GetRelatedTable_LandRadio(OrderTable, MissingTableAction.ReturnNothing)
         If tblLandRadio Is Nothing Then Return
 
         ' Searches by RecordGUID and adds rows under trBilledAssn; the same pattern holds for the
@@ -777,7 +777,7 @@ Friend Class WorkOrder
     '	if acct table is nothing then exit
     '	fill account relatedtable acctTable using fillTableManager where search group includes relatedGUID = relatedRecords.RecordGUID and relatedparentrow = itemintransfertable (BilledAssn record)
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_Account(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tblAcct As Data.Table = OrderReport.GetRelatedTable_AccountTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblAcct As Data.Table = OrderReport.GetRelatedTable_AccountTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblAcct Is Nothing Then Return
 
         Dim objAcctFill As New FillTableManager(tblAcct, Base, relateValue.RecordGUID, trBilledAssn)
@@ -787,7 +787,7 @@ Friend Class WorkOrder
     '4B1B AuthCode
     '	as above with acctTable using GetRelatedTable_AuthCodeTable
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_AuthCode(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tblAcctCode As Data.Table = OrderReport.GetRelatedTable_AuthCodeTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblAcctCode As Data.Table = OrderReport.GetRelatedTable_AuthCodeTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblAcctCode Is Nothing Then Return
 
         Dim objAuthCodeFill As New FillTableManager(tblAcctCode, Base, relateValue.RecordGUID, trBilledAssn)
@@ -797,7 +797,7 @@ Friend Class WorkOrder
     '4B1C Cellphone
     '	as above with acctTable using GetRelatedTable_CellPhoneTable
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_CellPhone(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tblCellPhone As Data.Table = OrderReport.GetRelatedTable_CellPhoneTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblCellPhone As Data.Table = OrderReport.GetRelatedTable_CellPhoneTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblCellPhone Is Nothing Then Return
 
         Dim objCellPhoneFill As New FillTableManager(tblCellPhone, Base, relateValue.RecordGUID, trBilledAssn)
@@ -809,7 +809,7 @@ Friend Class WorkOrder
     '	set currentCircuitRow = first circuit row in fillTableManager.RelatedDataTableFromLastFill
     '	call GatherReportData__OrderRelatedRecord_GetRelatedData_Segment (to handle segments related to this circuit)
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_Circuit(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tblCircuit As Data.Table = OrderReport.GetRelatedTable_CircuitTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblCircuit As Data.Table = OrderReport.GetRelatedTable_CircuitTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblCircuit Is Nothing Then Return
 
         Dim objCircuitFill As New FillTableManager(tblCircuit, Base, relateValue.RecordGUID, trBilledAssn)
@@ -833,7 +833,7 @@ Friend Class WorkOrder
     End Sub
 
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_AltCircuitName(objFillFromCircuit As FillTableManager)
-        Dim tblAltCircuitName As Data.Table = OrderReport.GetRelatedTable_AltCircuitName(OrderTable, MissingTableAction.DoNothing)
+        Dim tblAltCircuitName As Data.Table = OrderReport.GetRelatedTable_AltCircuitName(OrderTable, MissingTableAction.ReturnNothing)
         If tblAltCircuitName Is Nothing Then Return
 
         For Each trCircuitItem As Data.Row In objFillFromCircuit.RowsAddedLastFill
@@ -845,10 +845,10 @@ Friend Class WorkOrder
     '	' on an individual circuitrow
     '	billedAssnGUID = getBilledAssnSegmentAssoc for circuitRow.GUID, segmentRow.GUID
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_Segment(trBilledAssn As Data.Row)
-        Dim tblCircuit As Data.Table = OrderReport.GetRelatedTable_CircuitTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblCircuit As Data.Table = OrderReport.GetRelatedTable_CircuitTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblCircuit Is Nothing Then Return
 
-        Dim tblSegment As Data.Table = OrderReport.GetRelatedTable_SegmentTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblSegment As Data.Table = OrderReport.GetRelatedTable_SegmentTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblSegment Is Nothing Then Return
 
         If trBilledAssn.HasChildRowsCollectionForTable(tblCircuit) = False Then Return
@@ -911,7 +911,7 @@ Friend Class WorkOrder
             '			trSegment = objFillSegment.FillReportFromLoadedDataRow(segmentValues.dataRow)
             Dim trSegment As Data.Row = fillSegment.FillReportFromLoadedDataRow(segmentValues.DataRow)
             '			coll this GatherReportData__GetConnectivityData trSegment, segment.GUID
-            GatherReportData__GetConnectivityData(trBilledAssnComponent, segmentValues.GUID, Common.Schema.Assignment.Fields.ConnectCircuit_GUID, trSegment, Nothing)
+            GatherReportData__GetConnectivityData(trBilledAssnComponent, segmentValues.GUID, Common.Schema.Assignment.Fields.SegmentGUID, trSegment, Nothing)
             '			coll this GatherReportData__EquipmentAndServices trBilledAssnRow, BAguid
             GatherReportData__EquipmentAndServices(trBilledAssnComponent, billedAssnGUID, GetOrderGUID(Me.CurrentOrderRow))
             '			coll this GatherReportData__AcctManagement trBilledAssnRow, BAguid
@@ -937,7 +937,7 @@ Friend Class WorkOrder
     '4B1E General
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_General(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
         'acctTable = OrderReport.GetRelatedTable_GeneralTask
-        Dim tblGenTask As Data.Table = OrderReport.GetRelatedTable_GeneralTask(OrderTable, MissingTableAction.DoNothing)
+        Dim tblGenTask As Data.Table = OrderReport.GetRelatedTable_GeneralTask(OrderTable, MissingTableAction.ReturnNothing)
         If tblGenTask Is Nothing Then Return
 
         Dim objGenTaskFill As New FillTableManager(tblGenTask, Base, relateValue.RecordGUID, trBilledAssn)
@@ -952,9 +952,9 @@ Friend Class WorkOrder
 
     '4B1F Hardware
     'fill acctTable using fillTableManager where search group includes relatedGUID = relatedRecords.RecordGUID and itemInTransferTable as parentRow - OrderReport.GetRelatedTable_AS5300PhoneTable
-    '		GatherReportData__GetConnectivityData trTransferBilledAssn, GUID, Assignment.Fields.ConnectAS5300_GUID, rowInTransferTable, hsconnectivityloaded
+    '		GatherReportData__GetConnectivityData trTransferBilledAssn, GUID, Assignment.Fields.AS5300SetGUID, rowInTransferTable, hsconnectivityloaded
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_AS5300Phone(trBilledAssn As Data.Row, relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass, hsConnectivityLoaded As HashSet(Of Guid))
-        Dim tblAS5300 As Data.Table = OrderReport.GetRelatedTable_AS5300PhoneTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblAS5300 As Data.Table = OrderReport.GetRelatedTable_AS5300PhoneTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblAS5300 Is Nothing Then Return
 
         Dim objAS5300Fill As New FillTableManager(tblAS5300, Me.Base, relateValue.RecordGUID, trBilledAssn)
@@ -966,14 +966,14 @@ Friend Class WorkOrder
             ' matching GUID gets the connectivity, even if an earlier fill added it.
             For Each trAS5300 As Data.Row In tblAS5300.Rows
                 If GuidHelper.ObjectToGuid(trAS5300.Item(Schema.WorkOrderMain.Fields.GUID.ToString)) <> dtoAS5300.GUID Then Continue For
-                GatherReportData__GetConnectivityData(trBilledAssn, dtoAS5300.GUID, Common.Schema.Assignment.Fields.ConnectAS5300_GUID, trAS5300, hsConnectivityLoaded)
+                GatherReportData__GetConnectivityData(trBilledAssn, dtoAS5300.GUID, Common.Schema.Assignment.Fields.AS5300SetGUID, trAS5300, hsConnectivityLoaded)
                 Exit For
             Next
         Next
     End Sub
 
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_CiscoPhone(trBilledAssn As Data.Row, relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass, hsConnectivityLoaded As HashSet(Of Guid))
-        Dim tblCisco As Data.Table = OrderReport.GetRelatedTable_CiscoPhoneTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblCisco As Data.Table = OrderReport.GetRelatedTable_CiscoPhoneTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblCisco Is Nothing Then Return
 
         Dim objCiscoFill As New FillTableManager(tblCisco, Me.Base, relateValue.RecordGUID, trBilledAssn)
@@ -983,7 +983,7 @@ Friend Class WorkOrder
         For Each dtoCisco As DTOView.CiscoMenuList.DTOBasic In lstCisco
             For Each trCisco As Data.Row In tblCisco.Rows
                 If GuidHelper.ObjectToGuid(trCisco.Item(Schema.WorkOrderMain.Fields.GUID.ToString)) <> dtoCisco.GUID Then Continue For
-                GatherReportData__GetConnectivityData(trBilledAssn, dtoCisco.GUID, Common.Schema.Assignment.Fields.ConnectCisco_GUID, trCisco, hsConnectivityLoaded)
+                GatherReportData__GetConnectivityData(trBilledAssn, dtoCisco.GUID, Common.Schema.Assignment.Fields.CiscoSetGUID, trCisco, hsConnectivityLoaded)
                 Exit For
             Next
         Next
@@ -995,9 +995,9 @@ Friend Class WorkOrder
     '	foreach setmain row in SetMain table transfer
     '		loop all rows in SetMainTransferTable
     '			if row.guid = setmainRow.guid
-    '				GatherReportData__GetConnectivityData trTransferBilledAssn, cnSetMain.values.guid, Assignment.Fields.ConnectSet_GUID, rowInTransferTable, hsconnectivityloaded
+    '				GatherReportData__GetConnectivityData trTransferBilledAssn, cnSetMain.values.guid, Assignment.Fields.SetGUID, rowInTransferTable, hsconnectivityloaded
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_SetDevice(trBilledAssn As Data.Row, relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass, hsConnectivityLoaded As HashSet(Of Guid))
-        Dim tblSetMain As Data.Table = OrderReport.GetRelatedTable_SetMainTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tblSetMain As Data.Table = OrderReport.GetRelatedTable_SetMainTable(OrderTable, MissingTableAction.ReturnNothing)
         If tblSetMain Is Nothing Then Return
 
         Dim objSetMainFill As New FillTableManager(tblSetMain, Me.Base, relateValue.RecordGUID, trBilledAssn)
@@ -1009,7 +1009,7 @@ Friend Class WorkOrder
                 ' Matches the loaded source row to its report row by GUID. Only the first match
                 ' gets the connectivity.
                 If GuidHelper.ObjectToGuid(trSetMain.Item(Schema.WorkOrderMain.Fields.GUID.ToString)) <> GuidHelper.ObjectToGuid(drSrcSetMain.Item("GUID")) Then Continue For
-                GatherReportData__GetConnectivityData(trBilledAssn, cnSetMain.Values.GUID, Common.Schema.Assignment.Fields.ConnectSet_GUID, trSetMain, hsConnectivityLoaded)
+                GatherReportData__GetConnectivityData(trBilledAssn, cnSetMain.Values.GUID, Common.Schema.Assignment.Fields.SetGUID, trSetMain, hsConnectivityLoaded)
                 Exit For
             Next
         Next
@@ -1027,7 +1027,7 @@ Friend Class WorkOrder
     '	if acct table is nothing then exit
     '	fill acctTable using fillTableManager where search group includes relatedGUID = relatedRecords.RecordGUID and itemInTransferTable as parentRow
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_Subscriber(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tblSubs As Data.Table = OrderReport.GetRelatedTable_SubscriberTable(Me.OrderTable, MissingTableAction.DoNothing)
+        Dim tblSubs As Data.Table = OrderReport.GetRelatedTable_SubscriberTable(Me.OrderTable, MissingTableAction.ReturnNothing)
         If tblSubs Is Nothing Then Return
 
         Dim objSubsFill As New FillTableManager(tblSubs, Base, relateValue.RecordGUID, trBilledAssn)
@@ -1037,7 +1037,7 @@ Friend Class WorkOrder
     '?? MISSING HARDWARE
     '		acctTable = OrderReport.GetRelatedTable_HardwareTable
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_Hardware(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tbl As Data.Table = OrderReport.GetRelatedTable_HardwareTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tbl As Data.Table = OrderReport.GetRelatedTable_HardwareTable(OrderTable, MissingTableAction.ReturnNothing)
         If tbl Is Nothing Then Return
 
         Dim objfill As New FillTableManager(tbl, Me.Base, relateValue.RecordGUID, trBilledAssn)
@@ -1047,7 +1047,7 @@ Friend Class WorkOrder
     '4B1K StandardSetDevice
     '		acctTable = OrderReport.GetRelatedTable_StandardSetDeviceTable
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_StandardSetDevice(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tbl As Data.Table = OrderReport.GetRelatedTable_StandardSetDeviceTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tbl As Data.Table = OrderReport.GetRelatedTable_StandardSetDeviceTable(OrderTable, MissingTableAction.ReturnNothing)
         If tbl Is Nothing Then Return
 
         Dim objfill As New FillTableManager(tbl, Me.Base, relateValue.RecordGUID, trBilledAssn)
@@ -1057,7 +1057,7 @@ Friend Class WorkOrder
     '4B1L Bulk Import Project
     '		acctTable = OrderReport.GetRelatedTable_BulkImportProjectTable
     Private Sub GatherReportData__OrderRelatedRecord_GetRelatedData_BulkImportProject(ByVal trBilledAssn As Data.Row, ByVal relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass)
-        Dim tbl As Data.Table = OrderReport.GetRelatedTable_BulkImportProjectTable(OrderTable, MissingTableAction.DoNothing)
+        Dim tbl As Data.Table = OrderReport.GetRelatedTable_BulkImportProjectTable(OrderTable, MissingTableAction.ReturnNothing)
         If tbl Is Nothing Then Return
 
         Dim obj As New FillTableManager(tbl, Me.Base, relateValue.RecordGUID, trBilledAssn)
@@ -1068,13 +1068,13 @@ Friend Class WorkOrder
     Private Function GatherReportData_BilledAssignment_FixReferenceIfNeeded(relateValue As Common.Helpers.Table.WorkOrder.RelatedRecords.FieldValueClass) As Boolean
         Select Case relateValue.ComponentType
 
-            Case Common.WorkOrders.woDataComponents.componentType.Accounting
+            Case Common.WorkOrders.woDataComponents.componentType.Account
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_Account(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.AuthCode
+            Case Common.WorkOrders.woDataComponents.componentType.Auth_Code
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_AuthCode(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.CellPhone
+            Case Common.WorkOrders.woDataComponents.componentType.Cell_Phone
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_CellPhone(relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.Circuit
@@ -1083,7 +1083,7 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.General
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_General(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.SetDevice
+            Case Common.WorkOrders.woDataComponents.componentType.Set_Device
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_SetDevice(relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.Subscriber
@@ -1092,13 +1092,13 @@ Friend Class WorkOrder
             Case Common.WorkOrders.woDataComponents.componentType.Hardware
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_Hardware(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.StandardSetDevice
+            Case Common.WorkOrders.woDataComponents.componentType.Standard_Set_Device
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_StandardSetDevice(relateValue)
 
-            Case Common.WorkOrders.woDataComponents.componentType.BulkImportProject
+            Case Common.WorkOrders.woDataComponents.componentType.Bulk_Import_Project
                 GatherReportData_BilledAssignment_FixReferenceIfNeeded_BulkImportProject(relateValue)
 
-			Case Common.WorkOrders.woDataComponents.componentType.LandRadio
+			Case Common.WorkOrders.woDataComponents.componentType.Land_Radio
 				GatherReportData_BilledAssignment_FixReferenceIfNeeded_LandRadio(relateValue)
 
             Case Common.WorkOrders.woDataComponents.componentType.CiscoSet
@@ -1211,8 +1211,8 @@ Friend Class WorkOrder
 
 		Dim schBAPL As New DTOTable.BilledAssignment.SchemaName
         Dim searchString As New Search.Group
-        searchString.AddItemToSearch(New Search.Item(schBAPL.FnItemType, Search.Operator.EqualTo, DTOTable.BilledAssignment.ItemType.Number, DbType.Byte))
-        searchString.AddItemToSearch(New Search.Item(schBAPL.FnItemNumberorName, Search.Operator.EqualTo, strNumber, DbType.String))
+        searchString.AddItemToSearch(New Search.Item(schBAPL.FnItemType, Search.Operative.Equal, DTOTable.BilledAssignment.ItemType.Number, DbType.Byte))
+        searchString.AddItemToSearch(New Search.Item(schBAPL.FnItemNumberorName, Search.Operative.Equal, strNumber, DbType.String))
 
         ' Finds a billed assignment of type Number whose number text equals the component's. When
         ' none is found the link stays empty.
@@ -1237,13 +1237,13 @@ Friend Class WorkOrder
         ' Only these four connection fields also get a suffixed in-memory connectivity table under
         ' alternateParentRow. Any other field loads only the unsuffixed table under the billed
         ' assignment.
-        If fieldRecordGuid = Common.Schema.Assignment.Fields.ConnectAS5300_GUID Then
+        If fieldRecordGuid = Common.Schema.Assignment.Fields.AS5300SetGUID Then
             sufx = "13"
-        ElseIf fieldRecordGuid = Common.Schema.Assignment.Fields.ConnectCisco_GUID Then
+        ElseIf fieldRecordGuid = Common.Schema.Assignment.Fields.CiscoSetGUID Then
             sufx = "12"
-        ElseIf fieldRecordGuid = Common.Schema.Assignment.Fields.ConnectCircuit_GUID Then
+        ElseIf fieldRecordGuid = Common.Schema.Assignment.Fields.SegmentGUID Then
             sufx = "11"
-        ElseIf fieldRecordGuid = Common.Schema.Assignment.Fields.ConnectSet_GUID Then
+        ElseIf fieldRecordGuid = Common.Schema.Assignment.Fields.SetGUID Then
             sufx = "10"
         Else
             Return
@@ -1255,7 +1255,7 @@ Friend Class WorkOrder
     Private Sub GatherReportData__GetConnectivityData(ByVal trBilledAssn As Data.Row, ByVal recordGuid As System.Guid, ByVal fieldRecordGuid As CAIRS.Common.Schema.Assignment.Fields, inMemoryTableSuffix As String)
 
         ' The suffix picks the in-memory copy. An empty suffix gives the base connectivity table.
-        Dim tblConnectivity As Data.Table = OrderReport.GetRelatedTable_ConnectMainTable(Me.OrderTable, MissingTableAction.DoNothing, inMemoryTableSuffix)
+        Dim tblConnectivity As Data.Table = OrderReport.GetRelatedTable_ConnectMainTable(Me.OrderTable, MissingTableAction.ReturnNothing, inMemoryTableSuffix)
         If tblConnectivity Is Nothing Then Return
 
         ' Reads a single Assignment GUID whose given connection field equals recordGuid. If none
@@ -1276,7 +1276,7 @@ Friend Class WorkOrder
 
     ' 4B4A AcctM - Billing
     Private Sub GatherReportData__AcctManagement(trBilledAssn As Data.Row, billedAssnGUID As Guid)
-        Dim tblAcctM As Data.Table = Me.OrderReport.GetRelatedTable_AcctManagementTable(Me.OrderTable, MissingTableAction.DoNothing)
+        Dim tblAcctM As Data.Table = Me.OrderReport.GetRelatedTable_AcctManagementTable(Me.OrderTable, MissingTableAction.ReturnNothing)
         If tblAcctM Is Nothing Then Return
         ' Rows are matched through the table's parent relationship columns on trBilledAssn.
         Me.GatherReportData__LoadAllChildDataForRow_LoadTable(trBilledAssn, tblAcctM)
@@ -1284,7 +1284,7 @@ Friend Class WorkOrder
 
     ' 4B5 Customer Accounting
     Private Sub GatherReportData__CustomerAccounting(trBilledAssn As Data.Row, billedAssnGUID As Guid)
-        Dim tblCustomer As Data.Table = Me.OrderReport.GetRelatedTable_CustomerAccountingTable(Me.OrderTable, MissingTableAction.DoNothing)
+        Dim tblCustomer As Data.Table = Me.OrderReport.GetRelatedTable_CustomerAccountingTable(Me.OrderTable, MissingTableAction.ReturnNothing)
         If tblCustomer Is Nothing Then Return
         Me.GatherReportData__LoadAllChildDataForRow_LoadTable(trBilledAssn, tblCustomer)
     End Sub
@@ -1296,7 +1296,7 @@ Friend Class WorkOrder
         If Me.UseDynamicBilling Then
             'REPLACES CacheServerDynamicAssignedEquipmentNew.InitCache()
             '	tblEquip = OrderReport.GetRelatedTable_DynamicAssnEquipTable
-            Dim tblEquip As Data.Table = Me.OrderReport.GetRelatedTable_DynamicAssnEquipTable(Me.OrderTable, MissingTableAction.DoNothing)
+            Dim tblEquip As Data.Table = Me.OrderReport.GetRelatedTable_DynamicAssnEquipTable(Me.OrderTable, MissingTableAction.ReturnNothing)
             If tblEquip Is Nothing Then Return
 
             '	if tblEquip nothing then exit
@@ -1313,7 +1313,7 @@ Friend Class WorkOrder
             Me.GatherReportData__LoadAllChildData(tblEquip, trBilledAssn)
         Else
             'acctTable = OrderReport.GetRelatedTable_AssnEquipTable
-            Dim tblEquip As Data.Table = Me.OrderReport.GetRelatedTable_AssnEquipTable(Me.OrderTable, MissingTableAction.DoNothing)
+            Dim tblEquip As Data.Table = Me.OrderReport.GetRelatedTable_AssnEquipTable(Me.OrderTable, MissingTableAction.ReturnNothing)
             If tblEquip Is Nothing Then Return
 
             'new fillTableManager where search group includes billedassn.guid
@@ -1379,7 +1379,7 @@ Friend Class WorkOrder
             Dim parentValue As Object = trRelated.Item(rel.ParentColumnName)
             ' Every relationship pair becomes an equality on the parent row's value, typed by the
             ' pair's DataType.
-            tiFill.SearchGroup.AddItemToSearch(New Search.Item(rel.RelatedColumnName, Search.Operator.EqualTo, parentValue, rel.DataType))
+            tiFill.SearchGroup.AddItemToSearch(New Search.Item(rel.RelatedColumnName, Search.Operative.Equal, parentValue, rel.DataType))
         Next
 
 		For Each deepSearch As Data.ICustomSearchBuilder In childTable.CustomSearchList
@@ -1399,7 +1399,7 @@ Friend Class WorkOrder
     '5) Lookup custom work order tables
     Private Sub GatherReportData_WorkFlowCustomFieldsAndRelatedData()
         Dim tblBill As Data.Table = Me.CurrentOrderRow.Table
-        Dim tblCustom As Data.Table = Me.OrderReport.GetRelatedTable_WorkFlowFields(tblBill, MissingTableAction.DoNothing)
+        Dim tblCustom As Data.Table = Me.OrderReport.GetRelatedTable_WorkFlowFields(tblBill, MissingTableAction.ReturnNothing)
         If tblCustom Is Nothing Then Return
 
         Me.GatherReportData_WorkFlowCustomFields_GetRelatedData(tblCustom)
@@ -1464,7 +1464,7 @@ Friend Class WorkOrder
             Dim fnName As String = sch.Fn(Common.Schema.WorkFlowCustomField.Fields.Name)
 
             ' The search value is only a placeholder; the CustomFieldGUID setter replaces it.
-            Dim itSearchFlowFieldGuid As New Search.Item(fnGUID, Search.Operator.EqualTo, Me.CustomFieldGUID, DbType.Guid)
+            Dim itSearchFlowFieldGuid As New Search.Item(fnGUID, Search.Operative.Equal, Me.CustomFieldGUID, DbType.Guid)
             Me.m_dbCmdFlowField = Me.Base.BuildCommandWithoutDisplay(Me.m_helpDAO, sch.TableName, itSearchFlowFieldGuid, Nothing, 1, fnName)
         End Sub
 
@@ -1475,15 +1475,15 @@ Friend Class WorkOrder
 
         Private Function InitGetOrderFieldValueCommand(ByVal schOrderField As Common.Schema.WorkOrderField) As DbCommand
             Dim bld As New DAOHelper.DAOCommandBuilder(Me.m_helpDAO)
-            Dim fnName As String = schOrderField.Fn(Common.Schema.WorkOrderField.Fields.WorkFlowCustomField)
+            Dim fnName As String = schOrderField.Fn(Common.Schema.WorkOrderField.Fields.Standard_Field_Name)
             Dim fnDeleted As String = schOrderField.Fn(Common.Schema.WorkOrderField.Fields.Deleted)
             Dim fnOrderGUID As String = schOrderField.Fn(Common.Schema.WorkOrderField.Fields.OrderGUID)
             Dim sgSearchOrderFields As New Search.Group
             ' Parameters are set by position later: 0 is the field name and 1 is the order GUID.
             ' Keep the items in this order. The empty name and GUID are placeholders.
-            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnName, Search.Operator.EqualTo, String.Empty, DbType.String))
-            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnOrderGUID, Search.Operator.EqualTo, System.Guid.Empty, DbType.Guid))
-            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnDeleted, Search.Operator.EqualTo, False, DbType.Boolean))
+            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnName, Search.Operative.Equal, String.Empty, DbType.String))
+            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnOrderGUID, Search.Operative.Equal, System.Guid.Empty, DbType.Guid))
+            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnDeleted, Search.Operative.Equal, False, DbType.Boolean))
 
             Dim fnExtendedValue As String = schOrderField.Fn(Common.Schema.WorkOrderField.Fields.ExtendedValue)
             ' Falls back to Value when ExtendedValue is NULL and keeps the ExtendedValue column

@@ -29,7 +29,7 @@ Public Class WorkOrder
         If Not String.IsNullOrEmpty(workOrderNumber) Then
             Dim argsOrderByNumber As New DAODataCommand.ArgsBaseQueryInfo
             Dim schemaW As New Schema.WorkOrderMain
-            argsOrderByNumber.SearchGroup.AddItemToSearch(New Search.Item(schemaW.Fn(Schema.WorkOrderMain.Fields.Work_Order_Number), "=", workOrderNumber))
+            argsOrderByNumber.SearchGroup.AddItemToSearch(New Search.Item(schemaW.Fn(Schema.WorkOrderMain.Fields.Order_Number), "=", workOrderNumber, DbType.String))
             Using command As New DAODataCommand.StandardLoadByCriteria(Of DTO.Table.WorkOrderMain.DTOBasic)(argsOrderByNumber)
                 Dim order As DTO.Table.WorkOrderMain.DTOBasic = command.ForceLoadOneExpected()
                 If order IsNot Nothing Then
@@ -53,7 +53,7 @@ Public Class WorkOrder
     Private _workNotes As IEnumerable(Of WorkNoteWithAuthor)
     Private _workOrderActivity As IEnumerable(Of WorkOrderActivityWithUser)
 
-    Public ReadOnly Property WorkCenterView As View.WorkCenterView.DTOBasic
+    Public ReadOnly Property WorkCenterView As DTO.View.WorkCenterView.DTOBasic
         Get
             ' Reading id loads the work order first, because its time frame selects the work
             ' center row.
@@ -123,7 +123,7 @@ Public Class WorkOrder
                 ' The OR group replaces the default group so that either status matches. The
                 ' criteria hold no order guid, so the list covers every work order with either
                 ' status, not just this one.
-                args.SearchGroup = New Search.SearchGroup(Search.SearchOperator.eOr)
+                args.SearchGroup = New Search.SearchGroup(Search.SearchOperator.OR)
                 args.SearchGroup.AddItemToSearch(New Search.Item("Current_Status", "=", Table.WorkOrderMain.CurrentStatus.Open, DbType.Byte, "", Search.SimpleSqlFunctionType.None))
                 args.SearchGroup.AddItemToSearch(New Search.Item("Current_Status", "=", Table.WorkOrderMain.CurrentStatus.Closed, DbType.Byte, "", Search.SimpleSqlFunctionType.None))
                 Using command As New DAODataCommand.StandardLoadByCriteria(Of DTO.Table.WorkOrderMain.DTOBasic)(args)
@@ -137,10 +137,10 @@ Public Class WorkOrder
     Public Function GetWorkOrderActivityNote(type As String) As String
         Dim QueryArgs As New DAODataCommand.ArgsBaseQueryInfo()
         ' Sorted newest first, so the row taken is the latest match.
-        QueryArgs.OrderByDefaultList.Add(New DAODataCommand.SortItem(Schema.WorkOrderActivity.Fields.Time_Stamp.ToString(), DAODataCommand.SortItem.SortDirection.Descending))
-        QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", _workOrderGuid))
+        QueryArgs.OrderByDefaultList.Add(New DAODataCommand.SortItem(Schema.WorkOrderActivity.Fields.Activity_Date.ToString(), DAODataCommand.SortItem.SortDirection.Descending))
+        QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", _workOrderGuid, DbType.Guid))
         ' type is matched as a substring. A % or _ inside it acts as a LIKE wildcard.
-        QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.Activity_Type.ToString, " LIKE ", "%" & type & "%"))
+        QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.Activity_Note.ToString, " LIKE ", "%" & type & "%", DbType.String))
         If Me._activity Is Nothing Then
             Using commandStdLoadCriteria As New DAODataCommand.StandardLoadByCriteria(Of DTO.Table.WorkOrderActivity.DTOBasic)(QueryArgs)
                 Me._activity = commandStdLoadCriteria.TryLoadFirst()
@@ -215,7 +215,7 @@ Public Class WorkOrder
             If Me._workNotes Is Nothing Then
                 Dim args As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
 
-                args.SearchGroup = New Search.SearchGroup(Search.SearchOperator.eAnd)
+                args.SearchGroup = New Search.SearchGroup(Search.SearchOperator.AND)
                 ' Notes are linked through RelatedRecordGUID, not OrderGUID.
                 args.SearchGroup.AddItemToSearch(New Search.Item("RelatedRecordGUID", "=", Me._workOrderGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
                 Using command As New DAODataCommand.StandardLoadByCriteria(Of WorkNoteWithAuthor)(args)
@@ -230,7 +230,7 @@ Public Class WorkOrder
         Get
             If Me._workOrderActivity Is Nothing Then
                 Dim args As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
-                args.SearchGroup = New Search.SearchGroup(Search.SearchOperator.eAnd)
+                args.SearchGroup = New Search.SearchGroup(Search.SearchOperator.AND)
                 args.SearchGroup.AddItemToSearch(New Search.Item("OrderGUID", "=", Me._workOrderGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
                 Using command As New DAODataCommand.StandardLoadByCriteria(Of WorkOrderActivityWithUser)(args)
                     Me._workOrderActivity = command.LoadAll()

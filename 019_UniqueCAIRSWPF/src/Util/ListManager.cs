@@ -33,7 +33,7 @@ namespace Unique.CAIRS.WPF.Util
             lstData.Remove(fld);
             lstData.Insert(indx, fld);
         }
-        public static void RemoveItem<FIELDTYPE>(ObservableCollection<FIELDTYPE> lstData, FIELDTYPE fld)
+        public static void RemoveItem<FIELDTYPE>(this ObservableCollection<FIELDTYPE> lstData, FIELDTYPE fld)
         {
             if (fld == null)
                 return;

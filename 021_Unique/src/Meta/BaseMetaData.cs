@@ -13,12 +13,16 @@ namespace Unique.Meta
         protected BaseMetaData(int version, SystemMetadataCategory category)
         {
             Version = version;
-            Category = category;
+            Category = (byte)category;
         }
 
         public int Version { get; set; }
 
-        public SystemMetadataCategory Category { get; set; }
+        /// <summary>The category as SystemMetadataMain stores it (MetadataCategory).</summary>
+        public byte Category { get; set; }
+
+        [Newtonsoft.Json.JsonIgnore]
+        public SystemMetadataCategory CategoryAsEnum => (SystemMetadataCategory)Category;
 
         public string Key { get; set; }
 

@@ -538,7 +538,7 @@ Namespace ControlUtilities.DockManager
         Private Sub RefreshSharedGallery_DoRefresh_BuildLayoutGroup(ByVal modelLoad As Unique.Utilities.ModelState)
             Dim ds As DataSet
             ds = CType(modelLoad.HashTable("DataSet"), DataSet)
-            CurrentLayoutManager.CurrentLayoutGroup.DictSharedLayout = New Generic.Dictionary(Of String, DockLayoutItem)
+            CurrentLayoutManager.CurrentLayoutGroup.DictSharedLayout = New Dictionary(Of String, DockLayoutItem)
             If Unique.Utilities.ADOMod.IsDatasetWithRows(ds) Then
                 Dim tempFormLayoutShared As New Unique.CAIRS.Common.Schema.FormLayoutShared
                 With ds.Tables(0)
@@ -911,7 +911,7 @@ Namespace ControlUtilities.DockManager
                 Dim oldLayoutName As String
                 oldLayoutName = DirectCast(m_galleryActiveToolFromPersonal, KeyedSubObjectBase).Key
                 Dim newLayoutName As String
-                Dim dictLayouts As Generic.Dictionary(Of String, DockLayoutItem)
+                Dim dictLayouts As Dictionary(Of String, DockLayoutItem)
                 dictLayouts = CurrentLayoutManager.CurrentLayoutGroup.DictPersonalLayout
                 Using myForm As frmReplyBox = CreatePersonalLayoutNameInputForm()
                     myForm.InputText = oldLayoutName
@@ -983,7 +983,7 @@ Namespace ControlUtilities.DockManager
                 Dim oldLayoutName As String
                 oldLayoutName = DirectCast(m_galleryActiveToolFromShared, KeyedSubObjectBase).Key
                 Dim newLayoutName As String
-                Dim dictLayouts As Generic.Dictionary(Of String, DockLayoutItem)
+                Dim dictLayouts As Dictionary(Of String, DockLayoutItem)
                 dictLayouts = CurrentLayoutManager.CurrentLayoutGroup.DictSharedLayout
                 Using myForm As frmReplyBox = CreateSharedLayoutNameInputForm()
                     myForm.InputText = oldLayoutName

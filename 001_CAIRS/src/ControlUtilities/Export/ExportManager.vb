@@ -537,7 +537,7 @@ Namespace ControlUtilities.Export
             Get
                 ' This is read from the standard settings on every access and is False when
                 ' absent.
-                Return Unique.Framework.SystemSetting.LoadStandard().GetBoolean("Default PDF to Landscape", False)
+                Return Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Default PDF to Landscape", False)
             End Get
 
         End Property
@@ -551,7 +551,7 @@ Namespace ControlUtilities.Export
         Public ReadOnly Property PDFLandscapeWidthSetting() As Integer
             Get
                 ' 150 is used when the setting is absent.
-                Return Unique.Framework.SystemSetting.LoadStandard().GetInteger("PDF Landscape Width", 150)
+                Return Unique.Framework.SystemSetting.LoadStandard.GetInteger("PDF Landscape Width", 150)
 
             End Get
         End Property
@@ -566,7 +566,7 @@ Namespace ControlUtilities.Export
         Public ReadOnly Property PDFPortraitWidthSetting() As Integer
             Get
                 ' 100 is used when the setting is absent.
-                Return Unique.Framework.SystemSetting.LoadStandard().GetInteger("PDF Portrait Width", 100)
+                Return Unique.Framework.SystemSetting.LoadStandard.GetInteger("PDF Portrait Width", 100)
 
             End Get
         End Property
@@ -581,7 +581,7 @@ Namespace ControlUtilities.Export
             Get
                 ' This is read from the standard settings on every access and is False when
                 ' absent.
-                Return Unique.Framework.SystemSetting.LoadStandard().GetBoolean("Prompt for PDF Page Orientation", False)
+                Return Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Prompt for PDF Page Orientation", False)
             End Get
         End Property
 

@@ -95,7 +95,7 @@ Partial Public Class ExportableObject
         m_grid = TreeController.UltraGridRef
         Dim rowsInBand = m_grid.Rows
 
-        Dim relatedBand As ZenleMexBand = TreeController.PrimaryBand
+        Dim relatedBand As GridTreeController.ZenleMexBand = TreeController.PrimaryBand
         ' The grid's row count serves as both the empty check and the progress total.
         Dim bandRowsCount As Integer = rowsInBand.Count
 
@@ -223,6 +223,15 @@ Partial Public Class ExportableObject
 
         Return False
 
+    End Function
+
+    ''' <summary>
+    ''' A tree is written like a grid once all of its rows are loaded from the server (as the
+    ''' text export does); False when that load fails.
+    ''' </summary>
+    Private Function DoXMLExport_ExportTree(exportManager As UniqueExportBase) As Boolean
+        If Not TreeController.FetchAllDataFromServer(TreeController.RootRowsCollection, False, ProgressManager) Then Return False
+        Return DoXMLExport_ExportGrid(exportManager, TreeController.UltraGridRef)
     End Function
 
     Private Function DoXMLExport_ExportGrid(exportManager As UniqueExportBase, relatedGrid As UltraGrid) As Boolean
@@ -1130,7 +1139,7 @@ Partial Public Class ExportableObject
                                                                  rowsInBand As RowsCollection,
                                                                  ByRef totalExported As Integer) As Infragistics.Documents.Report.Table.ITableCell
 
-        Dim relatedBand As ZenleMexBand = TreeController.PrimaryBand.GetChildBandByKey(rowsInBand.Band.Key)
+        Dim relatedBand As GridTreeController.ZenleMexBand = TreeController.PrimaryBand.GetChildBandByKey(rowsInBand.Band.Key)
 
         Dim bandProgress As BandProgressItem = BeginProgress(rowsInBand.Count)
 

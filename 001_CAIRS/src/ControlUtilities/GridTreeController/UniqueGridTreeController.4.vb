@@ -415,6 +415,11 @@ Namespace ControlUtilities.GridTreeController
             Public e As Infragistics.Win.UltraWinDataSource.RowAddedEventArgs
             Public uniqueBand As ZenleMexBand
             Public rowManagerForNewRow As UniqueRowManager
+
+            ''' <summary>Whether the row was added in the given band (the same band of the tree).</summary>
+            Public Function SameBandAs(ByVal band As ZenleMexBand) As Boolean
+                Return band IsNot Nothing AndAlso uniqueBand Is band
+            End Function
         End Class
 
         Public Class AfterDataBlockLoadedEventArgs

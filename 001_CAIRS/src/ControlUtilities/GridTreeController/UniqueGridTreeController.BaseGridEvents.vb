@@ -639,7 +639,7 @@ Partial Public Class UniqueGridTreeController
         rowKey = dbField.DropKeyPrefix
         ' With NoFilter the key is just the prefix, so a cell loads once and is then reused.
         ' OnLoadDropdownBuildModel is not called in this case.
-        If dbField.SchemaRelateFilter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.NoFilter Then
+        If dbField.SchemaRelateFilter.TypeOfFilter = DBField.SchemaRelationshipFilter.FilterType.Custom_Use_Only Then
             Return rowKey
         End If
 

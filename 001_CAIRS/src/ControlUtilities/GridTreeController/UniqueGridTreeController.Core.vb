@@ -42,6 +42,15 @@ Namespace ControlUtilities.GridTreeController
             InitializeGrid()
         End Sub
 
+        ''' <summary>A tree list whose top band is run by a band manager of the form's own (its action set and row managers).</summary>
+        Public Sub New(ByVal grid As UltraGrid, ByVal bandManager As ZenleMexBand.UniqueBandManager)
+            MyBase.New()
+            m_ultraGridControl = grid
+            m_UltraData = New UltraDataSource()
+            m_primaryBand = New ZenleMexBand(Me, bandManager)
+            InitializeGrid()
+        End Sub
+
         ''' <summary>Loads the records of the top band the data source loads itself (a custom load, e.g. from a file).</summary>
         Public Sub New(ByVal grid As UltraGrid, ByVal actionSet As UniqueActionSet, ByVal customLoad As LoadDataDelegate)
             Me.New(grid, actionSet)
@@ -63,7 +72,7 @@ Namespace ControlUtilities.GridTreeController
             End Get
         End Property
 
-        Public ReadOnly Property DataInitialized As Boolean
+        Public ReadOnly Property IsDataInitialized As Boolean
             Get
                 Return m_dataInitialized
             End Get
@@ -75,21 +84,28 @@ Namespace ControlUtilities.GridTreeController
         ''' <summary>
         ''' Loads every row of a collection that has not been loaded yet (rather than block by block
         ''' as the grid shows them), e.g. before rows are dropped among them. Returns False when a
-        ''' load failed; showErrors tells the user why. progressCaption is shown in the grid while it loads.
+        ''' load failed; showErrors tells the user why. A progress manager, when given, counts the rows as they load.
         ''' </summary>
-        Public Function FetchAllDataFromServer(ByVal rows As UltraDataRowsCollection, ByVal showErrors As Boolean, Optional ByVal progressCaption As String = Nothing) As Boolean
-            Dim oldText As String = m_ultraGridControl.Text
-            If Not String.IsNullOrEmpty(progressCaption) Then m_ultraGridControl.Text = progressCaption
+        Public Function FetchAllDataFromServer(ByVal rows As UltraDataRowsCollection, ByVal showErrors As Boolean, Optional ByVal progress As CAIRS.ControlUtilities.ProgressManager.ProgressBase = Nothing) As Boolean
+            Dim bandProgress As CAIRS.ControlUtilities.ProgressManager.BandProgressItem = Nothing
+            If progress IsNot Nothing Then
+                bandProgress = progress.BeginProgressForBand(rows.Count)
+                progress.UpdateProgressText()
+            End If
             Try
                 For Each row As UltraDataRow In rows
                     If Not IsRowInitialized(row) Then ManageCellDataRequested_LoadData(row, True)
+                    If bandProgress IsNot Nothing Then
+                        bandProgress.CurrentRecord += 1
+                        progress.UpdateProgressText()
+                    End If
                 Next
                 Return True
             Catch ex As Exception
                 If showErrors Then DisplayMessage.ShowErrorForm(Me.ParentForm, ex)
                 Return False
             Finally
-                m_ultraGridControl.Text = oldText
+                If progress IsNot Nothing Then progress.FinishProgressForBand(bandProgress)
             End Try
         End Function
 
@@ -110,6 +126,11 @@ Namespace ControlUtilities.GridTreeController
 
         #Region "Loading"
 
+        ''' <summary>Loads the records with no parent record (the whole list).</summary>
+        Public Function LoadData() As Boolean
+            Return LoadData(Guid.Empty)
+        End Function
+
         ''' <summary>Loads the records of a parent record (Guid.Empty: with no parent).</summary>
         Public Function LoadData(ByVal searchGuid As Guid) As Boolean
             Return LoadData(New List(Of Unique.Utilities.UniqueModelStateItem), searchGuid)
@@ -125,6 +146,16 @@ Namespace ControlUtilities.GridTreeController
                 Return LoadData_Failed(ex)
             End Try
         End Function
+
+        ''' <summary>Loads the records in the background, with no parent record.</summary>
+        Public Sub LoadDataAsync()
+            LoadDataAsync(New List(Of Unique.Utilities.UniqueModelStateItem), Guid.Empty)
+        End Sub
+
+        ''' <summary>Loads the records of a parent record in the background (Guid.Empty: with no parent).</summary>
+        Public Sub LoadDataAsync(ByVal searchGuid As Guid)
+            LoadDataAsync(New List(Of Unique.Utilities.UniqueModelStateItem), searchGuid)
+        End Sub
 
         ''' <summary>Loads the records in the background; DataLoaded and AfterDataLoaded tell when they came.</summary>
         Public Sub LoadDataAsync(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), Optional ByVal searchGuid As Guid = Nothing)

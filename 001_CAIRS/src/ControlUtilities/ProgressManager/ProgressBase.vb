@@ -27,7 +27,7 @@ Namespace ControlUtilities.ProgressManager
     End Sub
 
     Public Sub New()
-      m_lstProgressItem = New Generic.List(Of BandProgressItem)
+      m_lstProgressItem = New List(Of BandProgressItem)
     End Sub
 
 #End Region

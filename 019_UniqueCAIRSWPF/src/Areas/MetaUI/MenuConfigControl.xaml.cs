@@ -5,7 +5,6 @@ using Unique.CAIRS.Common.MetaUI;
 using Unique.CAIRS.Common.TableMetadata;
 using Unique.CAIRS.ModuleInterface;
 using Unique.CAIRS.WPF.Element;
-using Unique.CAIRS.WPF.Meta;
 using Unique.Collections;
 using Unique.CoreBase;
 using Unique.CoreBase.Model;

@@ -1839,7 +1839,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             {
                 if (fld.Field != null)
                 {
-                    if (fld.Field.ErrorState != null && !ConvHelper.TryBoolean(fld.Field.ErrorState.IsGood))
+                    if (fld.Field.ErrorState != null && !ConvHelper.TryBoolean(fld.Field.ErrorState.IsGood, false))
                     {
                         MessageBox.Show("Missing invalid field(s) must be removed from Display before adding new fields.");
                         return false;
@@ -1856,7 +1856,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             {
                 if (fld.Field != null)
                 {
-                    if (fld.Field.ErrorState != null && !ConvHelper.TryBoolean(fld.Field.ErrorState.IsGood))
+                    if (fld.Field.ErrorState != null && !ConvHelper.TryBoolean(fld.Field.ErrorState.IsGood, false))
                     {
                         MessageBox.Show("Missing invalid field(s) must be removed from Sort before adding new fields.");
                         return false;

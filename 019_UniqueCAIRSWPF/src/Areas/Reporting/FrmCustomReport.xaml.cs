@@ -20,6 +20,9 @@ using Unique.CUtil;
 using Unique.DTO.View;
 using Unique.CAIRS.WPF.Element.Schedule;
 using Unique.DTO.Def;
+using SystemMetadataMain = Unique.DTO.Table.SystemMetadataMain;
+using SystemMetadataAssociation = Unique.DTO.Table.SystemMetadataAssociation;
+using SystemMetadataMenuReportConfiguration = Unique.DTO.View.SystemMetadataMenuReportConfiguration;
 
 namespace Unique.CAIRS.WPF.Areas.Reporting
 {
@@ -95,7 +98,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             DataMenu = new CustomReportViewModel(parentKey, reportType, cntSchedule, e);
             // Defaults to the first available view, or null when ViewList is empty.
             DataMenu.SelectedView = DataMenu.ViewList.FirstOrDefault();
-            DataMenu.ShowInMenu = reportType == SystemMetadataCategory.MENU;
+            DataMenu.ShowInMenu = reportType == SystemMetadataCategory.Menu;
             DataMenu.ShowOnRecord = reportType == SystemMetadataCategory.RECORD;
             // The show options can be edited only for reports created from a menu. A record report
             // keeps ShowOnRecord set and both boxes disabled.
@@ -107,7 +110,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         {
             try
             {
-                ShowExisting(dtoView.ReportMetaDataKey, dtoView.MenuMetaDataKey, SystemMetadataCategory.MENU);
+                ShowExisting(dtoView.ReportMetaDataKey, dtoView.MenuMetaDataKey, SystemMetadataCategory.Menu);
             }
             catch (Exception ex)
             {
@@ -141,7 +144,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         private CustomReportViewModel LoadExistingReport(string reportKey, string parentKey, SystemMetadataCategory p_reportType, bool loadScheduleControl)
         {
             var newMetadataMain = new SystemMetadataMain.DTOBasic();
-            newMetadataMain.MetadataCategory = (byte)SystemMetadataCategory.REPORT;
+            newMetadataMain.MetadataCategory = (byte)SystemMetadataCategory.Report;
             newMetadataMain.MetadataKey = reportKey;
 
             var dtoAssociation = new SystemMetadataAssociation.DTOBasic();

@@ -73,7 +73,33 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         public String Caption
         {
             get { return m_caption; }
-            set { SetPropertyField(ref m_caption, value); }
+            set
+            {
+                if (SetPropertyField(ref m_caption, value)) OnPropertyChanged(nameof(Label));
+            }
+        }
+
+        /// <summary>The text the menu buttons show: the caption.</summary>
+        public String Label
+        {
+            get { return Caption; }
+        }
+
+        /// <summary>The report's description; a view has none.</summary>
+        public String Description
+        {
+            get { return ReportModel?.ReportDescription; }
+        }
+
+        /// <summary>The one-letter mark of the item's kind the menu buttons show: R (report) or V (view).</summary>
+        public String ItemTypeCode
+        {
+            get { return IsReport ? "R" : "V"; }
+        }
+
+        public String ItemTypeDescription
+        {
+            get { return IsReport ? "Report" : "View"; }
         }
 
         public Boolean IsReport { get; set; }
@@ -107,6 +133,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
                 if (SetPropertyField(ref m_ReportConfig, value))
                 {
                     Caption = value?.Standard?.Caption;
+                    OnPropertyChanged(nameof(Description));
                 }
             }
         }

@@ -228,12 +228,12 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         {
             // Passing a null item means the action applies to the whole menu, not to a single
             // report.
-            ViewModel.ManageReportActionClicked(null, Constants.ReportMenu.Action.CollapseOff);
+            ViewModel.ManageReportActionClicked(null, Action.CollapseOff);
         }
 
         private void chkCollapse_Checked(object sender, RoutedEventArgs e)
         {
-            ViewModel.ManageReportActionClicked(null, Constants.ReportMenu.Action.CollapseOn);
+            ViewModel.ManageReportActionClicked(null, Action.CollapseOn);
         }
 
         private ReportItemViewModel GetBoundViewItem(object sender)

@@ -37,14 +37,14 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         private void btnView_Click(object sender, RoutedEventArgs e)
         {
             // A view run carries no report config. The item travels in View instead.
-            ReportActionArgs args = new ReportActionArgs(ReportActionArgs.Action.GenerateView, (FullReportConfig)null);
+            ReportActionArgs args = new ReportActionArgs(Action.GenerateView, (FullReportConfig)null);
             args.View = GetBoundViewItem(sender);
             ViewModel.OnReportActionClicked(args);
         }
 
         private void btnReport_Click(object sender, RoutedEventArgs e)
         {
-            ManageReportItemClicked(sender, ReportActionArgs.Action.GenerateReport);
+            ManageReportItemClicked(sender, Action.GenerateReport);
         }
 
         /// <summary>
@@ -60,7 +60,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             return (ReportItemViewModel)((FrameworkElement)sender).DataContext;
         }
 
-        private void ManageReportItemClicked(object sender, ReportActionArgs.Action whichAction)
+        private void ManageReportItemClicked(object sender, Action whichAction)
         {
             ViewModel.ManageReportActionClicked(this.GetBoundReportItem(sender), whichAction);
         }
@@ -116,7 +116,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
 
         private void btnAdd_Click(object sender, RoutedEventArgs e)
         {
-            ViewModel.ManageReportActionClicked(null, ReportActionArgs.Action.AddReport);
+            ViewModel.ManageReportActionClicked(null, Action.AddReport);
         }
 
         /// <summary>
@@ -157,13 +157,13 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             // call succeeded, so on cancel or failure the list keeps the item.
             if (DeleteReport(report))
             {
-                ViewModel.ManageReportActionClicked(report, ReportActionArgs.Action.DeleteReport);
+                ViewModel.ManageReportActionClicked(report, Action.DeleteReport);
             }
         }
 
         private void btnImport_Click(object sender, RoutedEventArgs e)
         {
-            ViewModel.ManageReportActionClicked(null, ReportActionArgs.Action.ImportReport);
+            ViewModel.ManageReportActionClicked(null, Action.ImportReport);
         }
 
         public event EventHandler ExcelButtonClicked;
@@ -174,22 +174,22 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
 
         private void btnConfigureItem_Click(object sender, RoutedEventArgs e)
         {
-            ManageReportItemClicked(sender, ReportActionArgs.Action.ManageReport);
+            ManageReportItemClicked(sender, Action.ManageReport);
         }
 
         private void chkCollapse_Unchecked(object sender, RoutedEventArgs e)
         {
-            ViewModel.ManageReportActionClicked(null, ReportActionArgs.Action.CollapseOff);
+            ViewModel.ManageReportActionClicked(null, Action.CollapseOff);
         }
 
         private void chkCollapse_Checked(object sender, RoutedEventArgs e)
         {
-            ViewModel.ManageReportActionClicked(null, ReportActionArgs.Action.CollapseOn);
+            ViewModel.ManageReportActionClicked(null, Action.CollapseOn);
         }
 
         private void btnAddFromDefault_Click(object sender, RoutedEventArgs e)
         {
-            ReportActionArgs args = new ReportActionArgs(ReportActionArgs.Action.CopyView, (FullReportConfig)null);
+            ReportActionArgs args = new ReportActionArgs(Action.CopyView, (FullReportConfig)null);
             args.View = this.GetBoundViewItem(sender);
             ViewModel.OnReportActionClicked(args);
         }
@@ -206,7 +206,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
 
         private void btnAddFromCustom_Click(object sender, RoutedEventArgs e)
         {
-            ManageReportItemClicked(sender, ReportActionArgs.Action.CopyReport);
+            ManageReportItemClicked(sender, Action.CopyReport);
         }
 
 
@@ -270,7 +270,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
                 // Careful!  Sender can be the button (on click) or the list (on key up), so can't use sender.
                 ReportItemViewModel report = GetBoundReportItem(cntReportList.SelectedItem);
                 if (report == null) return;
-                ViewModel.ManageReportActionClicked(report, ReportActionArgs.Action.GenerateReport);
+                ViewModel.ManageReportActionClicked(report, Action.GenerateReport);
             }
         }
 
@@ -283,7 +283,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
                 // Careful!  Sender can be the button (on click) or the list (on key up), so can't use sender.
                 ReportItemViewModel report = GetBoundReportItem(cntViewList.SelectedItem);
                 if (report == null) return;
-                ViewModel.ManageReportActionClicked(report, ReportActionArgs.Action.GenerateView);
+                ViewModel.ManageReportActionClicked(report, Action.GenerateView);
             }
         }
 

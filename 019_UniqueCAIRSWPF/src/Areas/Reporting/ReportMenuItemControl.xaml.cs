@@ -77,7 +77,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             return false;
         }
 
-        private void ManageReportItemClicked(object sender, ReportActionArgs.Action whichAction)
+        private void ManageReportItemClicked(object sender, Action whichAction)
         {
             ViewModel.ManageReportActionClicked(this.GetBoundReportItem(sender), whichAction);
         }
@@ -89,23 +89,23 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             // cancelled or failed delete leaves the item listed.
             if (DeleteReport(report))
             {
-                ViewModel.ManageReportActionClicked(report, ReportActionArgs.Action.DeleteReport);
+                ViewModel.ManageReportActionClicked(report, Action.DeleteReport);
             }
         }
 
         private void btnReport_Click(object sender, RoutedEventArgs e)
         {
-            ManageReportItemClicked(sender, ReportActionArgs.Action.GenerateReport);
+            ManageReportItemClicked(sender, Action.GenerateReport);
         }
 
         private void btnConfigureItem_Click(object sender, RoutedEventArgs e)
         {
-            ManageReportItemClicked(sender, ReportActionArgs.Action.ManageReport);
+            ManageReportItemClicked(sender, Action.ManageReport);
         }
 
         private void btnAddFromCustom_Click(object sender, RoutedEventArgs e)
         {
-            ManageReportItemClicked(sender, ReportActionArgs.Action.CopyReport);
+            ManageReportItemClicked(sender, Action.CopyReport);
         }
     }
 }

@@ -7,6 +7,12 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
     {
         PartialCollapse,
         FullCollapse,
-        AutoCollapsed
+        AutoCollapsed,
+
+        // The names the client's report grid uses for the states above: the user collapses the
+        // menu (Collapsed), a picked report collapses it by itself (Full, not kept as a preference).
+        Partial = PartialCollapse,
+        Collapsed = FullCollapse,
+        Full = AutoCollapsed
     }
 }

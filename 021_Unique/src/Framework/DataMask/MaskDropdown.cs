@@ -72,6 +72,14 @@ namespace Unique.Framework.DataMask
         };
 
         /// <summary>
+        /// The masks for a help list: each one as it is written (e.g. "LEFT(n)") with what it does.
+        /// </summary>
+        public static List<MaskItemHelpModel> BuildMaskHelp()
+        {
+            return Definitions.Select(d => new MaskItemHelpModel(d.Usage, d.Help)).ToList();
+        }
+
+        /// <summary>
         /// The list of masks for a help grid: ValueKEY shows how to write the mask, DataVALUE holds
         /// its code and Help tells what it does.
         /// </summary>

@@ -46,6 +46,22 @@ namespace Unique.Framework.Storage
         }
 
         /// <summary>
+        /// The stored object, or default when none is stored or it cannot be read.
+        /// </summary>
+        public static T GetObject<T>(string fileName)
+        {
+            try
+            {
+                string jsonData = null;
+                return GetObject<T>(fileName, ref jsonData);
+            }
+            catch (Exception)
+            {
+                return default(T);
+            }
+        }
+
+        /// <summary>
         /// The stored object, or a new one when none is stored or it cannot be read.
         /// </summary>
         public static T GetObjectOrDefault<T>(string fileName) where T : new()
@@ -79,6 +95,26 @@ namespace Unique.Framework.Storage
             }
             catch (Exception)
             {
+                return false;
+            }
+        }
+
+        /// <summary>
+        /// Writes the object with the given serializer settings (e.g. references kept); a write
+        /// failure returns False, or is thrown when throwOnError.
+        /// </summary>
+        public static bool TrySaveObject<T>(string fileName, T obj, bool throwOnError, JsonSerializerSettings settings)
+        {
+            try
+            {
+                var useSettings = settings ?? new JsonSerializerSettings();
+                useSettings.ConstructorHandling = m_settings.ConstructorHandling;
+                File.WriteAllText(GetFilePath(fileName), JsonConvert.SerializeObject(obj, Formatting.Indented, useSettings));
+                return true;
+            }
+            catch (Exception)
+            {
+                if (throwOnError) throw;
                 return false;
             }
         }

@@ -92,7 +92,7 @@ namespace Unique.Framework.TdmToVoip
                     continue;
 
                 //get the value from the ap for this AS5300Phone field
-                string valueFromAp = ap.GetFieldValue(GroupNames.Main_AS5300_Fields.ToString()
+                string valueFromAp = ap.GetFieldValue(GroupNames.Main_.ToString()
                     , fieldname);
 
                 //if null or empty, skip this one 

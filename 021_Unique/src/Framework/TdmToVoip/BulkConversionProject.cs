@@ -11,6 +11,7 @@ namespace Unique.Framework.TdmToVoip
     using Unique.CoreBase.DTO.Transfer;
     using Unique.CoreBase.Root.DAOCore.DAODataCommand;
     using SwitchType = Unique.DTO.Table.Switch.SwitchType;
+    using Switch = Unique.Lib.Model.Display.Switch;
     using DTOSpecializedSwitchFields = Unique.DTO.Table.SpecializedSwitchFields.DTOBasic;
     using DTOSetButton = Unique.DTO.View.ConfiguredSetButton.DTOBasic;
     using DTOSetDevice = Unique.DTO.View.ConfiguredSetDevice.DTOBasic;

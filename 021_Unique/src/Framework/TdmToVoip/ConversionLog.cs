@@ -2,7 +2,7 @@ namespace Unique.Framework.TdmToVoip
 {
     using Lib.Model.Display;
     using SwitchAPI.Foundation.Switch.TdmToVoipConversion;
-    using SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers;
+    using static SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers;
     using System;
     using System.Collections.Generic;
     using System.Diagnostics;

@@ -8,7 +8,7 @@ namespace Unique.Framework.User
     /// The UserSettings rows of one user, as the server hands them to the client at sign-in.
     /// </summary>
     [Serializable]
-    public class UserSettingsModel
+    public partial class UserSettingsModel
     {
         public UserSettingsModel(Guid userGuid, List<DTO.Table.UserSettings.DTOBasic> settings)
         {

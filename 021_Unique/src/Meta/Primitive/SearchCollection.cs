@@ -30,7 +30,10 @@ namespace Unique.Meta.Primitive
             this.UpdateSearchResults();
         }
 
-        public ObservableCollection<T> Original { get; private set; }
+        /// <summary>
+        /// The items searched; after replacing them, UpdateSearchResults shows them.
+        /// </summary>
+        public ObservableCollection<T> Original { get; set; }
 
         public ObservableCollection<T> Results { get; private set; }
 
@@ -52,6 +55,15 @@ namespace Unique.Meta.Primitive
         {
             this.Results.Clear();
             foreach (T item in this.Original.Where(this.IsMatch)) this.Results.Add(item);
+        }
+
+        /// <summary>
+        /// Adds an item to the original items and shows it if it matches the search.
+        /// </summary>
+        public void Add(T item)
+        {
+            this.Original.Add(item);
+            if (this.IsMatch(item)) this.Results.Add(item);
         }
 
         private bool IsMatch(T item)

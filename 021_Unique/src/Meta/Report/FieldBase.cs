@@ -28,5 +28,27 @@ namespace Unique.Meta.Report
         /// </summary>
         [JsonIgnore]
         public string FullyQualifiedName => Source?.SchemaKey + "." + Definition?.Name;
+
+        /// <summary>The caption the field had in the report designer.</summary>
+        public string Caption { get; set; }
+
+        /// <summary>
+        /// The source named by its path from the report's root ("Root > Parent > Table"), which
+        /// tells two joins to the same table apart in messages.
+        /// </summary>
+        [JsonIgnore]
+        public string AlternateSchemaName => Source?.ToString();
+
+        /// <summary>
+        /// The field with the whole path of sources (and the relationships) it is reached through.
+        /// </summary>
+        [JsonIgnore]
+        public string SourcePath => Source?.GetIdentityPath() + "." + Definition?.Name;
+
+        public override string ToString()
+        {
+            if (!string.IsNullOrEmpty(Caption)) return Caption;
+            return Definition?.Caption ?? Definition?.Name ?? string.Empty;
+        }
     }
 }

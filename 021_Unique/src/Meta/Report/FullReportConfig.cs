@@ -1,4 +1,6 @@
+using System.Collections.Generic;
 using Unique.Meta.Def;
+using AssociationDTOBasic = Unique.DTO.Table.SystemMetadataAssociation.DTOBasic;
 
 namespace Unique.Meta.Report
 {
@@ -10,6 +12,8 @@ namespace Unique.Meta.Report
     {
         public FullReportConfig()
         {
+            AddAssocList = new List<AssociationDTOBasic>();
+            RemoveAssocList = new List<AssociationDTOBasic>();
         }
 
         public FullReportConfig(Report standard, CustomConfig custom, string menuKey, SystemMetadataCategory reportType)
@@ -18,7 +22,15 @@ namespace Unique.Meta.Report
             Custom = custom;
             MenuKey = menuKey;
             ReportType = reportType;
+            AddAssocList = new List<AssociationDTOBasic>();
+            RemoveAssocList = new List<AssociationDTOBasic>();
         }
+
+        /// <summary>Association rows to write with the report (e.g. the external integrations chosen for it).</summary>
+        public List<AssociationDTOBasic> AddAssocList { get; set; }
+
+        /// <summary>Association rows to delete when the report is saved (integrations no longer chosen).</summary>
+        public List<AssociationDTOBasic> RemoveAssocList { get; set; }
 
         public Report Standard { get; set; }
 

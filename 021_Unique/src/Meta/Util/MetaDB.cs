@@ -41,6 +41,67 @@ namespace Unique.Meta.Util
             }
         }
 
+        /// <summary>The stored row of the category and key, or null when there is none.</summary>
+        public static MainDTOBasic LoadSingle(SystemMetadataCategory category, string metadataKey)
+        {
+            return LoadSingle((byte)category, metadataKey);
+        }
+
+        /// <summary>The stored row of the category and key, or null when there is none.</summary>
+        public static MainDTOBasic LoadSingle(byte category, string metadataKey)
+        {
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            {
+                return db.Fetch<MainDTOBasic>("SELECT " + MainColumns + " FROM SystemMetadataMain WHERE MetadataCategory = @0 AND MetadataKey = @1", category, metadataKey).FirstOrDefault();
+            }
+        }
+
+        /// <summary>
+        /// Writes the storage's items of the category (one saved item, e.g. a report) in one
+        /// transaction: each replaces its stored standard part, and its custom part too when
+        /// overrideCustom is set (else the stored custom part is kept; a new item takes the
+        /// storage's). The storage's links of which such an item is the child replace the item's
+        /// stored links of the same parent categories; its links of other parent categories (e.g.
+        /// profile limits) stay. Throws when the storage holds no item of the category.
+        /// </summary>
+        public static void MergeSingleWithAssociation(MetaJSONStorage storage, bool overrideCustom, SystemMetadataCategory category)
+        {
+            List<MainDTOBasic> items = (storage?.PrimaryList ?? new List<MainDTOBasic>()).Where(i => i.MetadataCategory == (byte)category).ToList();
+            if (!items.Any())
+                throw new ApplicationException("The metadata to save holds no item of the category " + category + ".");
+            var links = storage.AssociationList ?? new List<Unique.DTO.Table.SystemMetadataAssociation.DTOBasic>();
+
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            using (var transaction = db.GetTransaction())
+            {
+                foreach (MainDTOBasic item in items)
+                {
+                    int stored = db.ExecuteScalar<int>("SELECT COUNT(*) FROM SystemMetadataMain WHERE MetadataCategory = @0 AND MetadataKey = @1", item.MetadataCategory, item.MetadataKey);
+                    if (stored == 0)
+                        db.Execute("INSERT INTO SystemMetadataMain (" + MainColumns + ") VALUES (@0, @1, @2, @3, @4, @5)",
+                            item.MetadataCategory, item.MetadataKey, item.Caption, item.JSONStandard, item.JSONCustom, item.IsLimitByProfile);
+                    else if (overrideCustom)
+                        db.Execute("UPDATE SystemMetadataMain SET Caption = @2, JSONStandard = @3, JSONCustom = @4, IsLimitByProfile = @5 WHERE MetadataCategory = @0 AND MetadataKey = @1",
+                            item.MetadataCategory, item.MetadataKey, item.Caption, item.JSONStandard, item.JSONCustom, item.IsLimitByProfile);
+                    else
+                        db.Execute("UPDATE SystemMetadataMain SET Caption = @2, JSONStandard = @3, IsLimitByProfile = @4 WHERE MetadataCategory = @0 AND MetadataKey = @1",
+                            item.MetadataCategory, item.MetadataKey, item.Caption, item.JSONStandard, item.IsLimitByProfile);
+
+                    var itemLinks = links.Where(l => l.ChildCategory == item.MetadataCategory && string.Equals(l.ChildKey, item.MetadataKey, StringComparison.OrdinalIgnoreCase)).ToList();
+                    foreach (byte parentCategory in itemLinks.Select(l => l.ParentCategory).Distinct())
+                    {
+                        db.Execute("DELETE FROM SystemMetadataAssociation WHERE ChildCategory = @0 AND ChildKey = @1 AND ParentCategory = @2", item.MetadataCategory, item.MetadataKey, parentCategory);
+                    }
+                    foreach (var link in itemLinks.GroupBy(l => RowKey(l.ParentCategory, l.ParentKey), StringComparer.OrdinalIgnoreCase).Select(g => g.First()))
+                    {
+                        db.Execute("INSERT INTO SystemMetadataAssociation (ParentCategory, ParentKey, ChildCategory, ChildKey) VALUES (@0, @1, @2, @3)",
+                            link.ParentCategory, link.ParentKey, link.ChildCategory, link.ChildKey);
+                    }
+                }
+                transaction.Complete();
+            }
+        }
+
         /// <summary>
         /// The new items, with the custom part (JSONCustom) of the existing item of the same
         /// category and key, followed by the existing items the new storage does not hold.

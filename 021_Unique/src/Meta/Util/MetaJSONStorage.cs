@@ -63,6 +63,14 @@ namespace Unique.Meta.Util
         }
 
         /// <summary>
+        /// No row: the typed null a search of PrimaryList starts from before a row is found.
+        /// </summary>
+        public MainDTOBasic NullPrimaryDTO()
+        {
+            return null;
+        }
+
+        /// <summary>
         /// The PrimaryList row with the given MetadataKey (any case), or null.
         /// </summary>
         public MainDTOBasic GetItemInPrimaryList(string metadataKey)

@@ -50,7 +50,7 @@ namespace Unique.SP.Security
                 cmd.Append(
                     "INSERT INTO " + GlobalMenu.TableName + " (" + GlobalMenu.Field.GUID + ", " + GlobalMenu.Field.MenuKey + ", " + GlobalMenu.Field.CustomMenuName + ", " + GlobalMenu.Field.DefaultVisible + ")" +
                     " SELECT NEWID(), @0, @1, @2 WHERE NOT EXISTS (SELECT 1 FROM " + GlobalMenu.TableName + " WHERE " + GlobalMenu.Field.MenuKey + " = @0)",
-                    DefaultMenus[i, 0], DefaultMenus[i, 1], true);
+                    DefaultMenus[i, 0], DefaultMenus[i, 1], 1); // Append takes no Boolean value (Search.Item.GetDbTypeFromSystemType): the bit column gets 1
                 added += cmd.Execute();
             }
             return added;
@@ -75,7 +75,7 @@ namespace Unique.SP.Security
                     " SELECT NEWID(), s.GUID, g." + GlobalMenu.Field.MenuKey +
                     " FROM " + Unique.DTO.Table.SubscriberMain.SchemaDef.TableOrViewName + " s CROSS JOIN " + GlobalMenu.TableName + " g" +
                     " WHERE g." + GlobalMenu.Field.DefaultVisible + " = @0",
-                    true);
+                    1);
                 insert.Execute();
 
                 cnx.CommitTransaction();

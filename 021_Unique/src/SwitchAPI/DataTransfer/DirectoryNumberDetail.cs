@@ -52,9 +52,13 @@ namespace Unique.SwitchAPI.AS5300.DataTransfer.Child
         public NewDirectory()
         {
             this.UserDirectoryNumber = new SelectableTextField();
+            this.Aliases = new SimpleField<string>();
         }
 
         public SelectableTextField UserDirectoryNumber { get; private set; }
+
+        /// <summary>Other numbers or names the user is reached by.</summary>
+        public SimpleField<string> Aliases { get; private set; }
 
         private Guid m_numberPlanListingGuid;
         public Guid NumberPlanListingGuid

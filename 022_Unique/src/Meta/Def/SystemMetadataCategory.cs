@@ -141,6 +141,12 @@ namespace Unique.Meta.Def
         AdHocDisplayReports = 27,
 
         /// <summary>
+        /// The report list of a record layout module (019 ReportMenuControl builds it from the
+        /// layout's panes). No value is shown for it anywhere; 28 is the next free one.
+        /// </summary>
+        LayoutModule = 28,
+
+        /// <summary>
         /// Other names of the categories above.
         /// </summary>
         Datadictionary = DbSchema,
@@ -149,6 +155,30 @@ namespace Unique.Meta.Def
         SchemaObject = DbSchema,
         Schema = DbSchema,
         RelationshipObject = SchemaDeleteRenameList,
+        // Names the report designer (019 FrmCustomReport, CustomReportViewModel) gives the
+        // categories: a record report hangs under its table's schema, the report groups of an
+        // external system are its external integration (SystemMetadataMain.DoSelect loads the
+        // integration for that parent), and ExternalDelivery is the custom report delivery.
+        RECORD = Schema,
+        LISTENER = ExternalIntegration,
+        REPORTS = ExternalIntegration,
+        ExternalDelivery = CustomReportDelivery,
+        // Names of 018: GlobalCustomReport stores the global custom reports as Report items and
+        // loads an integration's reports under ExternalIntegration; RecordLayout stores its
+        // layouts as RecordLayout items.
+        Report_Config = Report,
+        External_Integration = ExternalIntegration,
+        Setup_Global_Custom_Report = RecordLayout,
+        // The report lists of the client's ReportGridControl (the ParentCategory of its list and
+        // the report type it hands to the designer): a record's list hangs under its schema and
+        // keeps the ShowOnRecord reports, a menu form's list under its menu (ShowInMenu), and a
+        // list built from a layout's panes is the layout module's.
+        RecordReportGroup = Schema,
+        SchemaReportGroup = Menu,
+        VirtualReportGroup = LayoutModule,
+        // The pane reports a record layout exports (019 RecordLayoutManager), as the report menu
+        // lists a layout's pane reports.
+        RecordActivity = LayoutModule,
 
         Unknown = 255
     }

@@ -7,6 +7,7 @@ namespace Unique.CAIRS.WPF.Areas.Facilities.Connectivity
 
     using Unique.Framework.Connectivity.Model;
     using Unique.Model;
+    using OptionSet = global::Unique.Model.OptionSet;
     using Unique.Utilities;
 
     using global::Unique.CAIRS.WPF.Util;

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for zone records. No extra actions are defined.
     /// </summary>
-    public class CALTETIXZone : IActionClass
+    public class CALTETIXZone : IActionClass, IActionBasic
     {
         #region Constants
         /// <summary>

@@ -12,7 +12,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// larger set of named actions. Each of those actions is routed to a facade, a data-access and
 	/// a model handler.
 	/// </summary>
-	public class CiscoPhone : IActionClass 
+	public class CiscoPhone : IActionClass, IActionBasic
 	{
         public const string ClassName = "CiscoPhone";
 

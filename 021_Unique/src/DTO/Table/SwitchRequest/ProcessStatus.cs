@@ -21,6 +21,11 @@ namespace Unique.DTO.Table.SwitchRequest
 		// Outcomes of a manual sync action that 018 SwitchSync reports in the model state's StatusCode.
 		SwitchUpdated				= 11,
 		SwitchReSynced				= 12,
-		UpToDate					= 13
+		UpToDate					= 13,
+		// Named by the client's switch request progress dialogs (FrmSwitchProgress, FrmSwitchProgressNew);
+		// no stored value shown anywhere: the next free values.
+		NotificationRequired		= 14,
+		IsValidated					= 15,
+		Queued						= 16
     }
 }

@@ -14,6 +14,16 @@ namespace Unique.DataFile.XLSX.Reader
     /// </summary>
     public class WorkSheetName
     {
+        public WorkSheetName()
+        {
+        }
+
+        public WorkSheetName(short sheetNumber, string sheetName)
+        {
+            SheetNumber = sheetNumber;
+            SheetName = sheetName;
+        }
+
         public string SheetName { get; set; }
         public short SheetNumber { get; set; }
 

@@ -37,6 +37,27 @@ namespace Unique.Framework.Security.Model
             return list;
         }
 
+        /// <summary>
+        /// The users of the lists in one list, each user once (by GUID): the first list's users
+        /// first, then those of the others not yet listed.
+        /// </summary>
+        public static System.Collections.Generic.List<ModelUserDisplay> Combine(params System.Collections.Generic.IEnumerable<ModelUserDisplay>[] lists)
+        {
+            var seen = new System.Collections.Generic.HashSet<Guid>();
+            var result = new System.Collections.Generic.List<ModelUserDisplay>();
+            foreach (var list in lists)
+            {
+                if (list == null)
+                    continue;
+                foreach (ModelUserDisplay user in list)
+                {
+                    if (user != null && seen.Add(user.GUID))
+                        result.Add(user);
+                }
+            }
+            return result;
+        }
+
         public Guid GUID { get; set; }
         public string UserName { get; set; }
         public string FirstName { get; set; }

@@ -12,7 +12,7 @@ namespace Unique.Framework.SystemSetting.Model
     /// empty or cannot be read as the asked type gives the default.
     /// </summary>
     [Serializable]
-    public class SettingManager
+    public partial class SettingManager
     {
         private readonly Dictionary<string, string> m_values = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
 

@@ -61,7 +61,7 @@ Friend Class GetColumnsFromTable
     End Sub
 
     ''' <summary>
-    ''' The result comes from a SELECT * on tablename, with the name inserted verbatim, and the
+    ''' The result comes from a SELECT * on tablename, with the name in brackets (016 has a table "Switch Cards"), and the
     ''' result is named after the table. AddColumnsIfMissing compares only its column names.
     ''' </summary>
     Public Function GetColumns(tablename As String) As DataTable
@@ -69,7 +69,7 @@ Friend Class GetColumnsFromTable
         Dim cb As ICommandBuilder
 
         cb = CreateBuilder()
-        cb.AddSelectAllFromTable(tablename)
+        cb.AddSelectAllFromTable("[" & tablename.Replace("]", "]]") & "]")
         fields = DAOManager.FillManager.FillSchema(cb.BuildDbCommand(True), tablename, False)
 
         Return fields

@@ -45,5 +45,9 @@ namespace Unique.Lib.Model.Display
         private DateTime? _Project_Open_Date;
         [Column("Project_Open_Date")]
         public DateTime? Project_Open_Date { get { return _Project_Open_Date; } set { _Project_Open_Date = value; MarkColumnModified("Project_Open_Date"); } }
+
+        private Guid? _SubscriberGUID;
+        [Column("SubscriberGUID")]
+        public Guid? SubscriberGUID { get { return _SubscriberGUID; } set { _SubscriberGUID = value; MarkColumnModified("SubscriberGUID"); } }
     }
 }

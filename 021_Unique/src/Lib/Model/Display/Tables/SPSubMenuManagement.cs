@@ -29,7 +29,7 @@ namespace Unique.Lib.Model.Display
                 "INSERT INTO " + sub + " (GUID, PortalMenuName, PackageType, VisibleOnPortal, MainMenuKey, SortPosition)" +
                 " SELECT NEWID(), m.CustomMenuName, @0, m.DefaultVisible, m.MenuKey, @1 FROM " + menu + " m" +
                 " WHERE NOT EXISTS (SELECT 1 FROM " + sub + " s WHERE s.MainMenuKey = m.MenuKey)",
-                0, 0);
+                new object[] { 0, 0 });
         }
 
         private System.Guid _GUID;
