@@ -58,7 +58,7 @@ Public Class FrmDigitsToAddMain
         e.Handled = True
 
         'Grab the Switch name for clearification
-        Dim SwitchGUID As Guid = GuidHelper.ObjectToGuid(e.Grid.Rows(0).Cells(Common.Schema.UCE_DigitsToAdd.Fields.UCE_DigitsToAddGUID.ToString).Value)
+        Dim SwitchGUID As Guid = GuidHelper.ObjectToGuid(e.Grid.Rows(0).Cells(Common.Schema.UCE_DigitsToAdd.Fields.SwitchGUID.ToString).Value)
         If SwitchGUID <> Guid.Empty Then
             Dim ModelStateSwitch As New ModelState("UCE_DigitsToAdd.LIST.SwitchName")
             ModelStateSwitch.HashTable("SwitchGUID") = SwitchGUID

@@ -65,7 +65,7 @@ Public Class FrmHomeMenu
         Try
             WebBrowser1.Url = New System.Uri("http://feed.vendor.example/feed/cairsfeed.html")
         Catch ex As Exception
-            Dim exceptionPresenter As New UICore.Utilities.ExceptionPresenter(Me)
+            Dim exceptionPresenter As New Unique.CAIRS.UI.UICore.Utilities.ExceptionPresenter(Me)
             exceptionPresenter.LoadExceptionIntoBrowser(ex, WebBrowser1)
         End Try
 

@@ -90,8 +90,8 @@ Public Class FrmListTimeSlips
     Private Sub m_treeTimeSlips_AfterRowAdded(ByVal sender As Object, ByVal e As CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeTimeSlips.AfterRowAdded
         ' Defaults for a new slip: the current time, the signed-in user, the work center if one
         ' was set, and the work order.
-        e.rowManagerForNewRow.UpdateFieldIfFound(WorkOrderLogTime.Fields.EnteredDateTime.ToString, Date.Now)
-        e.rowManagerForNewRow.UpdateFieldIfFound(WorkOrderLogTime.Fields.CrewMemberGUID.ToString, SystemSetting.Data.ApplicationData.Privileges.UserGUID)
+        e.rowManagerForNewRow.UpdateFieldIfFound(WorkOrderLogTime.Fields.Date_Added.ToString, Date.Now)
+        e.rowManagerForNewRow.UpdateFieldIfFound(WorkOrderLogTime.Fields.UserGUID.ToString, SystemSetting.Data.ApplicationData.Privileges.UserGUID)
 
         ' When no work center was set, that field keeps its default.
         If CurrentWorkCenterGUID <> Guid.Empty Then

@@ -97,7 +97,7 @@ Public Class FrmManageEquipmentAndServiceTypes
 
         e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Is_Service_Type.ToString, IsServiceType)
         e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Obsolete.ToString, False)
-        e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Return_Policy.ToString, EquipmentServiceMain.ReturnPolicy.None)
+        e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceType.Fields.Return_Policy.ToString, Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy.Never)
 
     End Sub
 

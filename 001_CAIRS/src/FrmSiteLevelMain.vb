@@ -34,9 +34,9 @@ Public Class FrmSiteLevelMain
             Dim nextLevel As Byte
 
             nextLevel = CByte(m_frmDetails.ValueInModelState(SiteLevel.KeyFields.NextSiteLevel.ToString()))
-            m_frmDetails.CurrentFieldValue(SiteLevel.Fields.SiteLevel.ToString()) = nextLevel
+            m_frmDetails.CurrentFieldValue(SiteLevel.Fields.Level_Number.ToString()) = nextLevel
         Else
-            m_frmDetails.CurrentFieldValue(SiteLevel.Fields.SiteLevel.ToString()) = m_frmDetails.CurrentFieldValue(SiteLevel.Fields.SiteLevel.ToString())
+            m_frmDetails.CurrentFieldValue(SiteLevel.Fields.Level_Number.ToString()) = m_frmDetails.CurrentFieldValue(SiteLevel.Fields.Level_Number.ToString())
         End If
 
         ' The base defaults run after the level field is written.
@@ -45,9 +45,9 @@ Public Class FrmSiteLevelMain
 
     Friend Overrides Sub Delete()
         Dim modelState As Unique.Utilities.ModelState
-        Dim keyField As String = SiteLevel.Fields.SiteLevel.ToString()
+        Dim keyField As String = SiteLevel.Fields.Level_Number.ToString()
 
-        modelState = New Unique.Utilities.ModelState(New Actions.SiteLevel().Delete.Key)
+        modelState = New Unique.Utilities.ModelState(Actions.SiteLevel.Delete)
 
         ' Answering No returns before anything is sent.
         If DisplayMessage.ShowMessage("Do you wish to delete this Site level?", MsgBoxStyle.YesNo, "Remove Site Level") = vbNo Then

@@ -36,7 +36,7 @@ Public Class FrmSiteMain
         Dim tools As ToolHelper = New ToolHelper("Site", 0)
         tools.HideDefaultSaveAndNewAction = True
         ' The Delete button is hidden unless the site delete action is allowed.
-        If Not Frm_SettingsTabSites.IsSiteActionAllowed(Actions.Site.DELETE.Key) Then
+        If Not Frm_SettingsTabSites.IsSiteActionAllowed(Actions.Site.DELETE) Then
             tools.HideDefaultDeleteAction = True
         End If
         tools.BeginNewGroup()
@@ -54,20 +54,20 @@ Public Class FrmSiteMain
         ' loading wins over the stored one.
         If Not LevelNumber.HasValue Then
             ' CByte throws an OverflowException for values above 255.
-            LevelNumber = CByte(m_frmDetails.CurrentFieldValue(Schema.Site.Fields.LevelNumber.ToString()))
+            LevelNumber = CByte(m_frmDetails.CurrentFieldValue(Schema.Site.Fields.Site_Level.ToString()))
         End If
     End Sub
     Protected Overrides Sub ShowForm_SetOtherDefaultFieldValues()
         MyBase.ShowForm_SetOtherDefaultFieldValues()
         ' Writes the held level into the new record. This may be Nothing when no level was set or
         ' loaded.
-        m_frmDetails.CurrentFieldValue(Schema.Site.Fields.LevelNumber.ToString()) = LevelNumber
+        m_frmDetails.CurrentFieldValue(Schema.Site.Fields.Site_Level.ToString()) = LevelNumber
     End Sub
 
     Protected Overrides Sub GridOverrideCellEditModeOnDetailsForm(columnName As String, ByRef cellEditMode As Infragistics.Win.UltraWinGrid.Activation)
         ' The site level is fixed on the details grid. It is set through LevelNumber, not typed
         ' in.
-        If columnName = SiteLevel.Fields.SiteLevel.ToString Then
+        If columnName = Schema.Site.Fields.Site_Level.ToString Then
             cellEditMode = Infragistics.Win.UltraWinGrid.Activation.NoEdit
         End If
     End Sub

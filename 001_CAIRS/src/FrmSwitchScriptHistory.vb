@@ -141,7 +141,7 @@ Public Class FrmSwitchScriptHistory
         If gridRow.Band Is m_treeController.PrimaryBand.GridBand Then
             requestIdString = Schema.View.SwitchScriptHistory.Fields.GUID.ToString
         Else
-            requestIdString = Schema.SwitchRequestParameter.Fields.REQUEST_GUID.ToString
+            requestIdString = Schema.SwitchRequestParameter.Fields.RequestGUID.ToString
         End If
 
         Return GuidHelper.ObjectToGuid(gridRow.Cells(requestIdString).Value)
@@ -155,7 +155,7 @@ Public Class FrmSwitchScriptHistory
         m_loadRequestGuid = requestGuid
 
         Dim log As New ModelState("SwitchScriptHistory.LIST.LogData")
-        log.HashTable(Schema.SwitchRequestLog.Fields.GUID.ToString) = requestGuid
+        log.HashTable("GUID") = requestGuid
 
         Dim dr As DataRow = Nothing
         Dim dt As DataTable
@@ -170,7 +170,7 @@ Public Class FrmSwitchScriptHistory
                 dt = DirectCast(log.HashTable("DataTable"), DataTable)
             Else
                 Dim srl As New SwitchRequestLog
-                dt = Helpers.Utility.GetDataTableFromSchema(srl, False)
+                dt = Unique.CAIRS.Common.Schema.Helpers.Utility.GetDataTableFromSchema(srl, False)
                 dr = dt.NewRow()
                 Dim add As Boolean
                 For Each field As DBField In srl.DBFields
@@ -195,9 +195,9 @@ Public Class FrmSwitchScriptHistory
 
             Dim srl As New SwitchRequestLog
 
-            Me.txtComm.Text = dr(srl.Fn(SwitchRequestLog.Fields.COMM_LOG)).ToString
-            Me.txtEvent.Text = dr(srl.Fn(SwitchRequestLog.Fields.EVENT_LOG)).ToString
-            Me.txtTrace.Text = dr(srl.Fn(SwitchRequestLog.Fields.TRACE_LOG)).ToString
+            Me.txtComm.Text = dr(srl.Fn(SwitchRequestLog.Fields.CommData)).ToString
+            Me.txtEvent.Text = dr(srl.Fn(SwitchRequestLog.Fields.EventData)).ToString
+            Me.txtTrace.Text = dr(srl.Fn(SwitchRequestLog.Fields.TraceData)).ToString
 
         Else
 

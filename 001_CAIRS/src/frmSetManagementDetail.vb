@@ -373,7 +373,7 @@ Public Class frmSetManagementDetail
         Dim tName As String = CStr(CType(sender, Infragistics.Win.UltraWinGrid.UltraGrid).Tag)
         Dim tGuid As System.Guid = New System.Guid(tName)
 
-        e.Row.Cells(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.SwitchTypeAssignmentGUID.ToString).Value = tGuid
+        e.Row.Cells(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString).Value = tGuid
     End Sub
     ''' <summary>
     ''' The parameter order is top, left, bottom, right. The property grid then edits every object
@@ -422,9 +422,9 @@ Public Class frmSetManagementDetail
         Dim i As Integer
         For i = rowCount To 0 Step -1
             If dsSetTypeButton.Tables("SetTypeButton").Rows(i).RowState <> DataRowState.Deleted Then
-                If buttonNumber = CInt(dsSetTypeButton.Tables("SetTypeButton").Rows(i)(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.SetTypeButtonNumber.ToString)) _
-                   AndAlso buttonType = CInt(dsSetTypeButton.Tables("SetTypeButton").Rows(i)(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.ButtonType.ToString())) Then
-                    targetButtonGuid = CType(dsSetTypeButton.Tables("SetTypeButton").Rows(i)(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.SetTypeButtonGUID.ToString), System.Guid)
+                If buttonNumber = CInt(dsSetTypeButton.Tables("SetTypeButton").Rows(i)(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Physical_Button_Number.ToString)) _
+                   AndAlso buttonType = CInt(dsSetTypeButton.Tables("SetTypeButton").Rows(i)(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Button_Type.ToString())) Then
+                    targetButtonGuid = CType(dsSetTypeButton.Tables("SetTypeButton").Rows(i)(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.GUID.ToString), System.Guid)
                     dsSetTypeButton.Tables("SetTypeButton").Rows(i).Delete()
                     Exit For
                 End If

@@ -361,7 +361,7 @@ Partial Class BillExecution
                 .AddRawSQLText(tblSub.Fn(SubscriberMain.Fields.ServiceCodeGUID))
                 .AddRawSQLText(" FROM ")
                 .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(basaAssoc.TableName, basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), _
-                    tblSub.TableName, tblSub.Fn(SubscriberMain.Fields.SubscriberGUID), True))
+                    tblSub.TableName, tblSub.Fn(SubscriberMain.Fields.GUID), True))
                 .AddRawSQLText(" WHERE ")
                 .AddSQLExpression(basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.AccountGUID), "=", accountGuid)
             End With

@@ -67,8 +67,8 @@ Partial Friend Class BillExecution
             cmdBuilder.AddFromClause()
             ' Left outer joins keep adjustments that have no site, type of service or
             ' organization; those columns come back NULL.
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Common.Schema.Site.Fields.SiteGUID))
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.TypeOfServiceGUID, True), schTos.TableName, schTos.Fn(Common.Schema.TypeOfService.Fields.TypeOfServiceGUID), False)
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Common.Schema.Site.Fields.GUID))
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.TypeOfServiceGUID, True), schTos.TableName, schTos.Fn(Common.Schema.TypeOfService.Fields.GUID), False)
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrgDataGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
             cmdBuilder.AddWhereClause()
             ' Only adjustments of the current bill are exported.

@@ -281,7 +281,7 @@ Partial Class BillExecution
 
         Private Function currentOverlayRow() As DataRow
             Dim sch As New Schema.BillOverlay
-            Dim fnGUID As String = sch.Fn(Schema.BillOverlay.Fields.BillOverlayGUID)
+            Dim fnGUID As String = sch.Fn(Schema.BillOverlay.Fields.GUID)
             Dim fnName As String = sch.Fn(Schema.BillOverlay.Fields.Overlay_Name)
             Dim fnLeft As String = sch.Fn(Schema.BillOverlay.Fields.Left_Position)
             Dim fnTop As String = sch.Fn(Schema.BillOverlay.Fields.Top_Position)

@@ -518,7 +518,7 @@ Partial Class BillExecution
         processManager.UpdateTotalRecordsToProcess(dtFolder.Rows.Count)
 
         Dim idxFolderName As Integer = dtFolder.Columns(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.DistributionFolderPath)).Ordinal
-        Dim idxBillHistoryFolderGuid As Integer = dtFolder.Columns(schema.Fn(Common.Schema.BilledHistoryFolderAssoc.Fields.BilledHistoryFolderAssocGUID, False)).Ordinal
+        Dim idxBillHistoryFolderGuid As Integer = dtFolder.Columns(schema.Fn(Common.Schema.BilledHistoryFolderAssoc.Fields.GUID, False)).Ordinal
         For Each rowFolder As DataRow In dtFolder.Rows
             Meta.Process.DbPause.CheckPauseOrShutdown()
             processManager.CurrentRecord += 1

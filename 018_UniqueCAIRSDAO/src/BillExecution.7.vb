@@ -169,7 +169,7 @@ Partial Friend Class BillExecution
             If helpDeliver Is Nothing Then Return String.Empty
 
             row = dt.NewRow
-            row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.BillingAccountFolderAssocGUID)) = Guid.NewGuid
+            row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.GUID)) = Guid.NewGuid
             row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.BillingAccountGUID)) = billingAccountGUID
             row.Item(schFolder.Fn(BillingAccountFolderAssoc.Fields.Folder_Name)) = DeliverBill__GetAccountFolder_NewFolderName(helpDeliver, schFolder)
 
@@ -487,7 +487,7 @@ Partial Friend Class BillExecution
     Private Sub DoRollbackByBillCycleHistory(ByVal p_ModelState As Utilities.ModelState)
         Dim historyGuid As Guid = DirectCast(p_ModelState.HashTable("GUID"), Guid)
         Dim schBillingCycleHistory As New Schema.BillingCycleHistory
-        Dim sFilter As New Utilities.Search.Item(schBillingCycleHistory.Fn(Schema.BillingCycleHistory.Fields.BillingCycleHistoryGUID), "=", historyGuid, DbType.Guid)
+        Dim sFilter As New Utilities.Search.Item(schBillingCycleHistory.Fn(Schema.BillingCycleHistory.Fields.GUID), "=", historyGuid, DbType.Guid)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(schBillingCycleHistory.TableName, sFilter, True, Nothing, 1, "*", Nothing, False)
 
         Dim schView As New View.BillingCycleHistoryDetailList

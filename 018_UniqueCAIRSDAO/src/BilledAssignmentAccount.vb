@@ -311,7 +311,7 @@ Public Class BilledAssignmentAccount
             booSelect.AddFromClause()
             booSelect.AddRawSQLText(sch.TableName)
             booSelect.AddWhereClause()
-            booSelect.AddSQLExpression(sch.Fn(SubscriberMain.Fields.SubscriberGuid, False), "=", subscriberGuid, DbType.Guid)
+            booSelect.AddSQLExpression(sch.Fn(SubscriberMain.Fields.GUID, False), "=", subscriberGuid, DbType.Guid)
 
             Using cmd As System.Data.Common.DbCommand = booSelect.BuildDbCommand(True)
                 Using reader As System.Data.Common.DbDataReader = m_conMan.ExecutionManager.ExecuteReader(cmd)
@@ -886,10 +886,10 @@ Public Class BilledAssignmentAccount
         Dim valueKey As String = schAccountList.Fn(View.BaseAccountConsolidation.Fields.OrgGUID, False)
         booCmd.AddRawSQLText(valueKey & " AS ValueKEY,")
         booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.Organization_Name, False) & " AS DataVALUE,")
-        booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.AccountGUID, False))
+        booCmd.AddRawSQLText(schAccountList.Fn(View.BaseAccountConsolidation.Fields.GUID, False))
         booCmd.AddRawSQLText(" FROM " & schAccountList.ViewName)
         Dim groOrgSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        groOrgSearch.AddItemToSearch(New Utilities.Search.Item(schAccountList.Fn(View.BaseAccountConsolidation.Fields.BillingAccountGUID, False), "=", acctGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+        groOrgSearch.AddItemToSearch(New Utilities.Search.Item(schAccountList.Fn(View.BaseAccountConsolidation.Fields.GUID, False), "=", acctGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         Helpers.Utility.ModelHelper.AddDropdownFilterGuidHashSetToSearch(p_modelState, groOrgSearch, valueKey)
         booCmd.AddWhereClauseFromSearchGroup(groOrgSearch, True)
 
@@ -990,7 +990,7 @@ Public Class BilledAssignmentAccount
 
         ' Subscribers are shown as "Last, First", built with SQL string concatenation using +.
         Dim valueKey = schMainSub.Fn(SubscriberMain.Fields.Last_Name, False) & " + ', ' + " & schMainSub.Fn(SubscriberMain.Fields.First_Name, False)
-        Dim sqlBuilder = DropDowns.BuildGenericDropdownSelectSql(helper, schMainSub.Fn(SubscriberMain.Fields.SubscriberGuid, False), {valueKey}, schMainSub.TableName, True)
+        Dim sqlBuilder = DropDowns.BuildGenericDropdownSelectSql(helper, schMainSub.Fn(SubscriberMain.Fields.GUID, False), {valueKey}, schMainSub.TableName, True)
 
         Dim groSiteSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' Subscribers are limited to the row's site, and also to its org when one is set.

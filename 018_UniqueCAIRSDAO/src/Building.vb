@@ -26,13 +26,13 @@ Public Class Building
     ''' Shared because it is called inside the MyBase.New argument, before this instance exists.
     ''' </summary>
     Private Shared Function Settings() As DAOBaseHelper
-        Dim dbh As New Unique.CoreBase.DAOBase.DAOBaseHelper(New Actions.Building(), "Building")
+        Dim dbh As New DAOBaseHelper(New Actions.Building(), "Building")
 
         ' Lists sort by building name unless an action passes its own ORDER BY.
         dbh.PrimarySortField = Schema.Building.Fields.Building_Name.ToString
         dbh.SourceSchema = New Schema.Building
-        dbh.Displays.InsertUpdate = Display.Building.InsertUpdate
-        dbh.Displays.List = Display.Building.List
+        dbh.Displays.InsertUpdate = Display.Keys.Building.InsertUpdate
+        dbh.Displays.List = Display.Keys.Building.List
 
         Return dbh
 
@@ -78,7 +78,7 @@ Public Class Building
              CAIRS.Common.Schema.View.BuildingCableService.Fields.BuildingGuid.ToString
 
         MyBase.DoList(p_modelState _
-                      , Display.Building.ListByConnectionService _
+                      , Display.Keys.Building.ListByConnectionService _
                       , selectDistinctFieldName _
                       , sortFields.ToString)
     End Sub
@@ -93,7 +93,7 @@ Public Class Building
 
         ' Same display and sort as Do_ListByCableService, but no distinct field is passed.
         MyBase.DoList(p_modelState _
-                      , Display.Building.ListByConnectionService _
+                      , Display.Keys.Building.ListByConnectionService _
                       , Nothing _
                       , sortFields.ToString)
     End Sub
@@ -168,7 +168,7 @@ Public Class Building
     End Sub
     Private Sub Do_ListByTerminalAndFrame(ByVal p_modelState As ModelState)
 
-        MyBase.DoList(p_modelState, Display.Building.ListByTerminalAndFrame, _
+        MyBase.DoList(p_modelState, Display.Keys.Building.ListByTerminalAndFrame, _
                                                      Nothing, _
                                                       " ORDER BY " & _
                                                       Schema.View.BuildingTerminalFrameList.AdditionalFields.BuildingAddr.ToString & "," & _

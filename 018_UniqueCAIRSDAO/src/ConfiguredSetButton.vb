@@ -895,8 +895,8 @@ Public Class ConfiguredSetButton
                 Dim qry As New DAOHelper.DAOCommandBuilder(prd)
                 qry.AddRawSQLText(String.Format("update {0} set {1} = ", dirLineSch.TableName, dirLineSch.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID, False)))
                 qry.AddSQLParameter(dirLineSch.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID, False), knvp.Value, DbType.Guid)
-                qry.AddRawSQLText(String.Format(" where {0} = ", dirLineSch.Fn(Schema.DirectoryLine.Fields.DirectoryLineGUID, False)))
-                qry.AddSQLParameter(dirLineSch.Fn(Schema.DirectoryLine.Fields.DirectoryLineGUID, False), knvp.Key, DbType.Guid)
+                qry.AddRawSQLText(String.Format(" where {0} = ", dirLineSch.Fn(Schema.DirectoryLine.Fields.GUID, False)))
+                qry.AddSQLParameter(dirLineSch.Fn(Schema.DirectoryLine.Fields.GUID, False), knvp.Key, DbType.Guid)
                 ' The "<>" condition leaves lines that already hold the new listing untouched.
                 qry.AddRawSQLText(String.Format(" and {0} <> ", dirLineSch.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID, False)))
                 ' The same column appears twice in the statement, so the second parameter gets a

@@ -584,7 +584,7 @@ Friend Class Connectivity
     Private Sub DoGetInBindingPost_DoWork(ByVal p_modelState As Utilities.ModelState)
 
         'Pickup whole Path GUID
-        Dim pathGuidFieldName As String = View.ConnectivityPathList.Fields.PathGUID.ToString
+        Dim pathGuidFieldName As String = View.ConnectivityPathList.Fields.ConnectionPathGUID.ToString
         Dim tempX As Object = p_modelState.HashTable(pathGuidFieldName)
         Dim pathGuidValue As Guid
         ' A missing key leaves Guid.Empty in the filter. A value of any type other than Guid makes
@@ -1043,12 +1043,12 @@ Friend Class Connectivity
     Private Sub DoSelect_FillCrossPath_ConnectionPathDropdown(ByVal crossGuid As Guid, ByVal dsCross As DataSet, ByVal schCrossPath As View.ConnectivityPathList, ByVal daoHelper As DAOHelper, ByVal dbConnection As DbConnection)
 
         Dim dbAdapterCross As DbDataAdapter = daoHelper.GetAdapterWithCommandBuilder()
-        Dim dropName As String = DropDowns.DropDownTableName(schCrossPath.Fn(View.ConnectivityPathList.Fields.PathGUID))
+        Dim dropName As String = DropDowns.DropDownTableName(schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID))
         Dim schConnectionPath As New Schema.ConnectionPath()
 
         Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schConnectionPath.Fn(Schema.ConnectionPath.Fields.GUID, False), New String() {schConnectionPath.Fn(Schema.ConnectionPath.Fields.PathName, False)}, schConnectionPath.TableName, True)
 
-        daoDropCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schConnectionPath.TableName, schConnectionPath.Fn(Schema.ConnectionPath.Fields.GUID, False), schCrossPath.ViewName, schCrossPath.Fn(View.ConnectivityPathList.Fields.PathGUID), False, Nothing, False))
+        daoDropCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schConnectionPath.TableName, schConnectionPath.Fn(Schema.ConnectionPath.Fields.GUID, False), schCrossPath.ViewName, schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID), False, Nothing, False))
         daoDropCmd.AddRawSQLText(" WHERE ")
         daoDropCmd.AddSQLExpression(schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionGUID), "=", crossGuid, DbType.Guid)
 
@@ -1060,7 +1060,7 @@ Friend Class Connectivity
         Dim dtCrossPath As DataTable = dsCross.Tables(schCrossPath.ViewName)
 
         'Disable dropdowns
-        Dim dcPath As DataColumn = dtCrossPath.Columns(schCrossPath.Fn(View.ConnectivityPathList.Fields.PathGUID))
+        Dim dcPath As DataColumn = dtCrossPath.Columns(schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID))
         Display.Properties.ColumnIsDropdown(dcPath) = True
 
     End Sub
@@ -1359,7 +1359,7 @@ Friend Class Connectivity
 
         'special setup for terminals in use flag
         Select Case fieldName
-            Case View.ConnectivityPathList.Fields.PathGUID.ToString
+            Case View.ConnectivityPathList.Fields.ConnectionPathGUID.ToString
 
                 Dim schMultiple As New View.TerminalAppearanceUsage
                 Dim fnCrossConnect As String = schMultiple.Fn(View.TerminalAppearanceUsage.Fields.CrossConnectGUID)
@@ -1417,7 +1417,7 @@ Friend Class Connectivity
             Case View.ConnectivityPathList.Fields.ConnectionGroup.ToString
                 DoGetDropdown_GetSettings_Connection(p_modelState, objDropSettings)
 
-            Case View.ConnectivityPathList.Fields.PathGUID.ToString
+            Case View.ConnectivityPathList.Fields.ConnectionPathGUID.ToString
                 DoGetDropdown_GetSettings_Path(p_modelState, objDropSettings)
 
             Case Else
@@ -1776,7 +1776,7 @@ Friend Class Connectivity
         End If
 
         objDropSettings.Relation = View.TerminalAppearanceUsage.PathGUIDRelationship()
-        objDropSettings.DropDownName = DropDowns.DropDownTableName(View.ConnectivityPathList.Fields.PathGUID.ToString) 'Need to use some name from the same schema as the dropdown
+        objDropSettings.DropDownName = DropDowns.DropDownTableName(View.ConnectivityPathList.Fields.ConnectionPathGUID.ToString) 'Need to use some name from the same schema as the dropdown
     End Sub
 
     ''' <summary>
@@ -2453,7 +2453,7 @@ Friend Class Connectivity
         End If
 
         'get column ordinals required for this part of the method
-        Dim fnPathGuid As String = schConnectivityPathList.Fn(View.ConnectivityPathList.Fields.PathGUID)
+        Dim fnPathGuid As String = schConnectivityPathList.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID)
         Dim fnConnectionGuid As String = schConnectivityPathList.Fn(View.ConnectivityPathList.Fields.ConnectionGUID)
 
         Dim intPathOrdinal As Integer = dtConnectivityPathList.Columns(fnPathGuid).Ordinal
@@ -2544,7 +2544,7 @@ Friend Class Connectivity
         For Each drPathListRow As DataRow In dtConnPathList.Rows
             Dim drRowAr() As DataRow = dtCrossPathView.Select(Schema.CrossPath.Fields.ConnectionPathGUID.ToString _
                                            & "='" & drPathListRow.Item(View.ConnectivityPathList.Fields.ConnectionGUID.ToString).ToString _
-                                           & "' and " & Schema.CrossPath.Fields.TerminalConnectionGUID.ToString & "='" & drPathListRow.Item(View.ConnectivityPathList.Fields.TerminalConnectionGUID.ToString).ToString & "'")
+                                           & "' and " & Schema.CrossPath.Fields.TerminalConnectionGUID.ToString & "='" & drPathListRow.Item(View.ConnectivityPathList.Fields.ConnectionGUID.ToString).ToString & "'")
 
             If drRowAr.Length > 0 Then
                 drPathListRow(View.ConnectivityPathList.Fields.CableNumberOrder.ToString) = CInt(drPathListRow(View.ConnectivityPathList.Fields.CableNumberOrder.ToString)) + CInt(drRowAr(0).Item("MAXPOS"))
@@ -2699,7 +2699,7 @@ Friend Class Connectivity
         returnValue.dbAdapter = DoUpdate_FillCrossData(daoHelper, dtUpdate, schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), crossGuid, dbTrans, True)
 
         'Sync path from the View to the Main Table
-        Dim intCrossPathRowsSaved As Integer = SyncTableFromView(dtUpdate, dtCrossPathView, schCrossPathView, schCrossPathView.Fn(View.ConnectivityPathList.Fields.PathGUID), schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), Connectivity.MissingViewRowAction.ThrowError, schCrossPath.Fn(Schema.CrossPath.Fields.PathEndGUID, False))
+        Dim intCrossPathRowsSaved As Integer = SyncTableFromView(dtUpdate, dtCrossPathView, schCrossPathView, schCrossPathView.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID), schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), Connectivity.MissingViewRowAction.ThrowError, schCrossPath.Fn(Schema.CrossPath.Fields.PathEndGUID, False))
 
         'Save the Cross Path changes
         returnValue.dtMain = dtUpdate
@@ -3165,12 +3165,12 @@ Friend Class Connectivity
                             drPath = dtPath.NewRow
                             drPath(schPathList.Fn(View.ConnectivityPathList.Fields.GUID)) = Guid.NewGuid
                             drPath(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionGUID)) = dtSource.Rows(0)(schCrossConnect.Fn(Schema.CrossConnect.Fields.GUID, False))
-                            drPath(schPathList.Fn(View.ConnectivityPathList.Fields.TerminalConnectionGUID)) = drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.GUID))
-                            drPath(schPathList.Fn(View.ConnectivityPathList.Fields.PathGUID)) = pathGuid
+                            drPath(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionGUID)) = drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.GUID))
+                            drPath(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID)) = pathGuid
                             ' The ConnectionMultiple link is looked up only when both the terminal
                             ' and the path resolved to a GUID.
                             If Not Utilities.Extensions.IsEmpty(pathGuid) AndAlso Not Utilities.Extensions.IsEmpty(terminalGuid) Then
-                                drPath(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionMultipleGUID)) = multipleLookup.GetConnectionMultipleGuid(pathGuid, terminalGuid, String.Format(errorFormat, dictPathNames(pathGuid), dictTerminalNames(terminalGuid)))
+                                drPath(schPathList.Fn(View.ConnectivityPathList.Fields.MultipleGUID)) = multipleLookup.GetConnectionMultipleGuid(pathGuid, terminalGuid, String.Format(errorFormat, dictPathNames(pathGuid), dictTerminalNames(terminalGuid)))
                             End If
                             drPath(schPathList.Fn(View.ConnectivityPathList.Fields.CableNumberOrder)) = pathPosition
                             pathPosition += 1
@@ -3182,11 +3182,11 @@ Friend Class Connectivity
                     'Check the paths of the previous terminal against the next terminal
                     For Each drTerminalRow As DataRow In dtTerminal.Rows
                         For Each drPathRow As DataRow In dtPath.Rows
-                            If drPreviousTerminal IsNot Nothing AndAlso Object.Equals(drPathRow(schPathList.Fn(View.ConnectivityPathList.Fields.TerminalConnectionGUID)), drPreviousTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.GUID))) Then
+                            If drPreviousTerminal IsNot Nothing AndAlso Object.Equals(drPathRow(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionGUID)), drPreviousTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.GUID))) Then
                                 Dim rowTerminalGuid As Guid = Utilities.GuidHelper.ObjectToGuid(drTerminalRow(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.TerminalGUID)))
-                                Dim rowPathGuid As Guid = Utilities.GuidHelper.ObjectToGuid(drPathRow(schPathList.Fn(View.ConnectivityPathList.Fields.PathGUID)))
+                                Dim rowPathGuid As Guid = Utilities.GuidHelper.ObjectToGuid(drPathRow(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID)))
                                 If Not Utilities.Extensions.IsEmpty(rowTerminalGuid) AndAlso Not Utilities.Extensions.IsEmpty(rowPathGuid) Then
-                                    drPath(schPathList.Fn(View.ConnectivityPathList.Fields.ConnectionMultipleGUID)) = multipleLookup.GetConnectionMultipleGuid(rowPathGuid, rowTerminalGuid, String.Format(errorFormat, dictPathNames(rowPathGuid), dictTerminalNames(rowTerminalGuid)))
+                                    drPath(schPathList.Fn(View.ConnectivityPathList.Fields.MultipleGUID)) = multipleLookup.GetConnectionMultipleGuid(rowPathGuid, rowTerminalGuid, String.Format(errorFormat, dictPathNames(rowPathGuid), dictTerminalNames(rowTerminalGuid)))
                                 End If
                             End If
                         Next

@@ -501,7 +501,7 @@ Public Class DirectoryLineProperties
         DBCB.AddRawSQLText(" , ")
         DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.COSNameGUID, False), "=", ClassOfServiceNameGuid, DbType.Guid)
         DBCB.AddRawSQLText(" WHERE ")
-        DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DirLinePropGUID, False), "=", CType(setMngtRecord(Schema.View.SetManagementList.Fields.DirLinePropGUID.ToString), Guid), DbType.Guid)
+        DBCB.AddSQLExpression(dirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID, False), "=", CType(setMngtRecord(Schema.View.SetManagementList.Fields.DirLinePropGUID.ToString), Guid), DbType.Guid)
 
         DBCmd = DBCB.BuildDbCommand(True)
 
@@ -552,12 +552,12 @@ Public Class DirectoryLineProperties
         Dim AccountNumberGuid As New Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
 
         For Each dsRow As DataRow In ds.Tables("DirectoryLine").Rows
-            AccountNumberGuid.AddItemToSearch(New Utilities.Search.Item(Common.Schema.DirectoryLineProperties.Fields.DirLinePropGUID.ToString, "=", dsRow.Item(Common.Schema.DirectoryLine.Fields.DirectoryLineGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+            AccountNumberGuid.AddItemToSearch(New Utilities.Search.Item(Common.Schema.DirectoryLineProperties.Fields.GUID.ToString, "=", dsRow.Item(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         Next
         ' With no directory lines, a Guid.Empty condition keeps the search from having no
         ' condition, so only rows keyed by Guid.Empty can match.
         If ds.Tables("DirectoryLine").Rows.Count = 0 Then
-            AccountNumberGuid.AddItemToSearch(New Utilities.Search.Item(Common.Schema.DirectoryLineProperties.Fields.DirLinePropGUID.ToString, "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+            AccountNumberGuid.AddItemToSearch(New Utilities.Search.Item(Common.Schema.DirectoryLineProperties.Fields.GUID.ToString, "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         End If
 
         Dim dispBuild As New DisplayBuilderHelper
@@ -603,7 +603,7 @@ Public Class DirectoryLineProperties
         dbCB.AddRawSQLText(" SET ")
         dbCB.AddSQLExpression(Common.Schema.DirectoryLineProperties.Fields.HuntGroup.ToString, "=", huntGroupName, DbType.String)
         dbCB.AddRawSQLText(" WHERE ")
-        dbCB.AddSQLExpression(Common.Schema.DirectoryLineProperties.Fields.DirLinePropGUID.ToString, "=", dirLinePropGUID, DbType.Guid)
+        dbCB.AddSQLExpression(Common.Schema.DirectoryLineProperties.Fields.GUID.ToString, "=", dirLinePropGUID, DbType.Guid)
 
         Using updateCmd As DbCommand = dbCB.BuildDbCommand(True)
             rowsAffected = dao.DB.ExecuteNonQuery(updateCmd)

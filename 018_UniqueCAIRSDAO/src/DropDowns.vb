@@ -9,6 +9,10 @@ Imports Unique.CAIRS.Common.Helpers.DAOCore
 
 Public Class DropDowns
 
+       ''' <summary>The column names a dropdown's select gives its key and its text (BuildGenericDropdownSelectSql).</summary>
+       Public Const ValueFieldName As String = "ValueKEY"
+       Public Const DataFieldName As String = "DataVALUE"
+
        Private m_daoHelper As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
 	Private m_DataSet As DataSet
        Private m_dtMain As DataTable ' may be a reference to a table in the dataset or a DataTable without a linked dataset

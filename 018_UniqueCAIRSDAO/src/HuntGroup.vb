@@ -91,7 +91,7 @@ Public Class HuntGroup
            dcb.AddRawSQLText(" WHERE ")
            ' The subquery uses the same switch filter as GetHuntGroups, so every member's group
            ' is among the loaded groups.
-           dcb.AddRawSQLText(grpMem.Fn(SwitchHuntGroupMemberView.Fields.GroupGUID))
+           dcb.AddRawSQLText(grpMem.Fn(SwitchHuntGroupMemberView.Fields.DirectoryHuntGroupGUID))
            dcb.AddRawSQLText(" IN ( ")
            dcb.AddRawSQLText("SELECT " & grp.Fn(SwitchHuntGroupView.Fields.GUID) & " From " & grp.ViewName)
            dcb.AddRawSQLText(" WHERE ")
@@ -109,7 +109,7 @@ Public Class HuntGroup
                ds.Tables.Add(dsGrpMem.Tables(HUNT_GROUPMEM_TABLE).Copy)
                ' Adding the relation also creates constraints. Group GUIDs must be unique and
                ' each GroupGUID must match a loaded group, or Add throws.
-               ds.Relations.Add(HUNT_GROUPMEM_RELNAME, ds.Tables(HUNT_GROUP_TABLE).Columns(grp.Fn(SwitchHuntGroupView.Fields.GUID)), ds.Tables(HUNT_GROUPMEM_TABLE).Columns(grpMem.Fn(SwitchHuntGroupMemberView.Fields.GroupGUID)))
+               ds.Relations.Add(HUNT_GROUPMEM_RELNAME, ds.Tables(HUNT_GROUP_TABLE).Columns(grp.Fn(SwitchHuntGroupView.Fields.GUID)), ds.Tables(HUNT_GROUPMEM_TABLE).Columns(grpMem.Fn(SwitchHuntGroupMemberView.Fields.DirectoryHuntGroupGUID)))
            End If
            ' Hashtable.Add throws if the state already holds a "DataSet" entry.
            p_modelState.HashTable.Add("DataSet", ds)
@@ -221,13 +221,13 @@ Public Class HuntGroup
            Dim dcb As New DAOHelper.DAOCommandBuilder(dbHelper)
            dcb.AddRawSQLText("SELECT " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.GUID, True) & "," & grpMem.Fn(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name, True))
            dcb.AddRawSQLText(" FROM " & grp.ViewName & " INNER JOIN ")
-           dcb.AddRawSQLText(grpMem.TableName & " ON " & grp.Fn(SwitchHuntGroupMemberView.Fields.NumberGUID) & " = " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.GUID, True))
+           dcb.AddRawSQLText(grpMem.TableName & " ON " & grp.Fn(SwitchHuntGroupMemberView.Fields.DirectoryLineGUID) & " = " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.GUID, True))
            dcb.AddRawSQLText(" WHERE ")
            dcb.AddSQLExpression(grpMem.Fn(Schema.SwitchHuntGroup.Fields.SwitchGUID, False), "=", switchGuid, DbType.Guid)
            dcb.AddRawSQLText(" AND ")
            ' For example, "12" matches "1234" and "5120". An empty extension matches every
            ' member. A % or _ in the input acts as a LIKE wildcard.
-           dcb.AddSQLExpression(grp.Fn(SwitchHuntGroupMemberView.Fields.Number), " LIKE ", "%" & exten & "%", DbType.String)
+           dcb.AddSQLExpression(grp.Fn(SwitchHuntGroupMemberView.Fields.Hunt_Group_Member), " LIKE ", "%" & exten & "%", DbType.String)
            dcb.AddRawSQLText(" Order By " & grpMem.Fn(Schema.SwitchHuntGroup.Fields.Hunt_Group_Name, False))
            da.SelectCommand = dcb.BuildDbCommand
            da.SelectCommand.Connection = cnn

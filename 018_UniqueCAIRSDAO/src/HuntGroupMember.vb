@@ -36,7 +36,7 @@ Public Class HuntGroupMember
        ''' </summary>
        Private Shared Function Settings() As DAOBase.DAOBaseHelper
            Dim ht As New DAOBase.DAOBaseHelper(New Actions.HuntGroupMember, "HuntGroupMember")
-           ht.SourceSchema = New SwitchHuntGroupMember
+           ht.SourceSchema = New Schema.SwitchHuntGroupMember
 
            ht.Displays.InsertUpdate = "HuntGroupMember.InsertUpdate"
            ht.Displays.List = "HuntGroupMember.InsertUpdate"
@@ -52,14 +52,14 @@ Public Class HuntGroupMember
            ' The OR group matches a member whose NumberGUID equals any of the GUIDs added below.
            Dim numbers As New Search.Group(Search.SearchOperator.[OR])
            If p_modelState.HashTable.ContainsKey("GUID") Then
-               numbers.AddItemToSearch(New Utilities.Search.Item(SwitchHuntGroupMember.Fields.NumberGUID.ToString, "=", p_modelState.HashTable.Item("GUID"), DbType.Guid))
+               numbers.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString, "=", p_modelState.HashTable.Item("GUID"), DbType.Guid))
                Dim dbh = New DisplayBuilderHelper
                Dim ds = dbh.BuildDisplayDataByUserPrivileges("HuntGroupMember.Select", m_UserPrivs, numbers)
                p_modelState.HashTable.Item("DataSet") = ds
            Else
                Dim modelDS As DataSet = p_modelState.HashTable.Item("DataSet")
                For Each dr As DataRow In modelDS.Tables("DirectoryLine").Rows
-                   numbers.AddItemToSearch(New Utilities.Search.Item(SwitchHuntGroupMember.Fields.NumberGUID.ToString, "=", dr.Item(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid))
+                   numbers.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString, "=", dr.Item(Common.Schema.DirectoryLine.Fields.GUID.ToString), DbType.Guid))
                Next
                Dim dbh = New DisplayBuilderHelper
                Dim ds = dbh.BuildDisplayDataByUserPrivileges("HuntGroupMember.Select", m_UserPrivs, numbers)
@@ -170,7 +170,7 @@ Public Class HuntGroupMember
        Private Sub DoNotInCAIRS(ByVal record As DataRow)
            ' Builds one row from the sync record. Every schema column must exist in the record
            ' under the same name, or Item throws and the row is marked as an error.
-           Dim switchSchema As New SwitchHuntGroupMember
+           Dim switchSchema As New Schema.SwitchHuntGroupMember
            Dim switchnumDT As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(switchSchema, False, False)
 
            Dim ndr As DataRow = switchnumDT.NewRow
@@ -195,7 +195,7 @@ Public Class HuntGroupMember
            'get columnValuesFromTheRecord
            Dim huntGroupMemberGuid As Guid = record("SwitchHuntGroupMemberGUID_CAIRS")
            ' These are the local side of the record, read from columns with the "_CAIRS" suffix.
-           Dim huntGroupGuid As Guid = record(SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString & "_CAIRS")
+           Dim huntGroupGuid As Guid = record(Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString & "_CAIRS")
 
            Dim modelState As New ModelState("HuntGroupMember.DELETE")
            modelState.HashTable.Add("GUID", huntGroupMemberGuid)
@@ -245,7 +245,7 @@ Public Class HuntGroupMember
        ''' it back as an update.
        ''' </summary>
        Private Sub DoOutOfSync(ByVal record As DataRow)
-           Dim switchSchema As New SwitchHuntGroupMember
+           Dim switchSchema As New Schema.SwitchHuntGroupMember
            Dim cairsGuid As Guid = record(switchSchema.TableName & "GUID")
            Dim modState As New ModelState("HuntGroupMember.SELECT")
            modState.HashTable.Add("GUID", cairsGuid)
@@ -274,7 +274,7 @@ Public Class HuntGroupMember
            Dim doh As New DAOHelper(Nothing, Nothing, Nothing)
            Dim cb As New DAOHelper.DAOCommandBuilder(doh)
            cb.AddRawSQLText("SELECT * FROM SwitchHuntGroupMember WHERE ")
-           cb.AddSQLExpression(SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString, "=", groupGuid, DbType.Guid)
+           cb.AddSQLExpression(Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString, "=", groupGuid, DbType.Guid)
            Dim dt As New DataTable
            dt.Load(doh.DB.ExecuteReader(cb.BuildDbCommand))
            Return dt

@@ -196,7 +196,7 @@ Partial Public Class SwitchSync
       'Get the Switch Datatype
       If dtSwitch.Rows.Count > 0 Then
         Dim drSwitch As DataRow = dtSwitch.Rows(0)
-        iSwitchTypeID = CByte(drSwitch(oSwitch.Fn(Common.Schema.Switch.Fields.SwitchTypeId)))
+        iSwitchTypeID = CByte(drSwitch(oSwitch.Fn(Common.Schema.Switch.Fields.Switch_Type)))
       Else
         p_modelState.HashTable.Add("ErrorMsg", "Switch not found.")
         Throw New UniqueException("Switch not Found.")

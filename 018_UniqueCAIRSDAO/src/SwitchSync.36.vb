@@ -486,7 +486,7 @@ Partial Public Class SwitchSync
             Dim sw As New Common.Schema.Switch
             ' Reads the switch GUID from the first switch row only, so the switch table must not
             ' be empty.
-            Dim associatedSwitchGuid As Guid = GuidHelper.ObjectToGuid(switchDataView.Table.Rows(0).Item(pg.Fn(Common.Schema.PortGroup.Fields.AssociatedSwitchGuid, False)))
+            Dim associatedSwitchGuid As Guid = GuidHelper.ObjectToGuid(switchDataView.Table.Rows(0).Item(pg.Fn(Common.Schema.PortGroup.Fields.SwitchGUID, False)))
 
             Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
             'get XX PortGuid for the current summary record
@@ -498,11 +498,11 @@ Partial Public Class SwitchSync
             xxPortDA.AddRawSQLText(" FROM " & pd.TableName & " INNER JOIN ")
             xxPortDA.AddRawSQLText(pg.TableName & " ON " & pd.Fn(Common.Schema.PortDetail.Fields.PortGroupGUID, True))
             xxPortDA.AddRawSQLText(" = " & pg.Fn(Common.Schema.PortGroup.Fields.GUID, True) & " INNER JOIN ")
-            xxPortDA.AddRawSQLText(sw.TableName & " ON " & pg.Fn(Common.Schema.PortGroup.Fields.AssociatedSwitchGuid, True))
+            xxPortDA.AddRawSQLText(sw.TableName & " ON " & pg.Fn(Common.Schema.PortGroup.Fields.SwitchGUID, True))
             xxPortDA.AddRawSQLText(" = " & sw.Fn(Common.Schema.Switch.Fields.GUID, True))
             xxPortDA.AddRawSQLText(" WHERE ")
             xxPortDA.AddRawSQLText("(")
-            xxPortDA.AddSQLExpression(pd.Fn(Common.Schema.PortDetail.Fields.PortNum, False), "=", "XX", DbType.String)
+            xxPortDA.AddSQLExpression(pd.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), "=", "XX", DbType.String)
             xxPortDA.AddRawSQLText(") AND (")
             xxPortDA.AddSQLExpression(sw.Fn(Common.Schema.Switch.Fields.GUID, True), "=", associatedSwitchGuid, DbType.Guid)
             xxPortDA.AddRawSQLText(")")

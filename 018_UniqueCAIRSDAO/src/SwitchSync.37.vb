@@ -71,7 +71,7 @@ Partial Public Class SwitchSync
 					Dim drNewPortGroup As DataRow = dtPortGroup.NewRow
 					drNewPortGroup("GUID") = insertPGGuid
 					drNewPortGroup(SyncSchema.PortGroup.Fields.SwitchGUID.ToString) = SyncArgs.SwitchGuid
-					drNewPortGroup(SyncSchema.PortGroup.Fields.PortGroup.ToString) = portGroup
+					drNewPortGroup(SyncSchema.PortGroup.Fields.Port_Group_Name.ToString) = portGroup
 					dtPortGroup.Rows.Add(drNewPortGroup)
 					Dim dsToInsert As New DataSet
 					dsToInsert.Tables.Add(dtPortGroup)

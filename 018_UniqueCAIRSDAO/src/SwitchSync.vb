@@ -161,7 +161,7 @@ Partial Public Class SwitchSync
                     If dtPortDumpData.Rows.Count > 0 Then
                         portSentToQueuetoProcess = False
                         ''Find the record in the Cisco details table, if it exists (based on name).
-                        findFilter = String.Concat("[", CS2100_LEN.OutputFields.PortName.ToString, "]= '", pDetailsName.ToString, "'")
+                        findFilter = String.Concat("[", CS2100_LEN.OutputFields.LEN.ToString, "]= '", pDetailsName.ToString, "'")
                         dtrtn = dtPortDumpData.Select(findFilter)
 
                         ' Stored ports that the dump does list are skipped in this pass; the
@@ -545,7 +545,7 @@ Partial Public Class SwitchSync
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.SwitchGuid)) = switchGUID
             ' portAction is never changed from its start value, so every log row carries the
             ' same action.
-            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.PortAction)) = portAction
+            drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.SyncType)) = portAction
             ' LogDate takes local time from Now.
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.Date_Time)) = Now
             drssiLog_Blank(ssiDataLog.Fn(SwitchSyncImportLog.Fields.User_Name)) = portChanges_UserName.UserName

@@ -418,7 +418,7 @@ Partial Public Class SwitchSync
         End Sub
 
         Protected Overrides Sub InsertValueIntoRow(ByVal reportRow As DataRow, ByVal reportResultsRow As DataRow, ByVal syncData As SyncComparisonData, ByVal internalName As String, ByVal externalName As String, ByVal association As DataRow, ByVal prefetchData As Object)
-            If internalName = CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.HuntGroupGUID, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString Then
+            If internalName = CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString Then
                 'Need to special case the hunt group GUIDs because we need to build up some information ahead of time.
                 'Lookup the hunt group by the hunt group number
                 If syncData.InternalColumnsToCompare.Contains(internalName) = False Then
@@ -726,7 +726,7 @@ Partial Public Class SwitchSync
             With ReportResultsRow
                 'This is to prevent null value for these columns that have not allowed nulls on them.
                 If .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.ServiceType.ToString) Is DBNull.Value OrElse .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.ServiceType.ToString) Is Nothing Then .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.ServiceType.ToString) = CType(0, Unique.CAIRS.Common.Schema.PortDetail.MultiModeServiceType)
-                If .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortLocked.ToString) Is DBNull.Value OrElse .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortLocked.ToString) Is Nothing Then .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortLocked.ToString) = False
+                If .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.IsLocked.ToString) Is DBNull.Value OrElse .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.IsLocked.ToString) Is Nothing Then .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.IsLocked.ToString) = False
                 If .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.InventoryItem.ToString) Is DBNull.Value OrElse .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.InventoryItem.ToString) Is Nothing Then .Item(Unique.CAIRS.Common.Schema.PortDetail.Fields.InventoryItem.ToString) = False
             End With
             Return MyBase.BeforeAddRow(ReportResultsRow, reportResultView, reportDataRow)

@@ -406,7 +406,7 @@ Partial Public Class SwitchSync
         ' An existing group gets the new member appended unless its position is already taken.
         If dirSwitchHuntGroup.Rows.Count > 0 Then
             drHuntGroup = dirSwitchHuntGroup.Rows(0)
-            DirectoryHuntGroupGUID = drHuntGroup.Item(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.DirectoryHuntGroupGUID, False))
+            DirectoryHuntGroupGUID = drHuntGroup.Item(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.GUID, False))
             dtSwitchHuntGroupMember = GetSwitchHuntGroupMember_directoryHuntGroupGUID(DirectoryHuntGroupGUID)
 
             If dtSwitchHuntGroupMember.Rows.Count > 0 Then
@@ -455,7 +455,7 @@ Partial Public Class SwitchSync
                         End If
                     End If
                     drHuntGroupMember = dtSwitchHuntGroupMember.NewRow
-                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
+                    drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID, False)) = Guid.NewGuid
                     drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
                     drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
                     drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False)) = LNO
@@ -467,7 +467,7 @@ Partial Public Class SwitchSync
                 ' A group with no members takes the new member at any position and keeps the
                 ' directory line uid. No device lookup runs on this path.
                 drHuntGroupMember = dtSwitchHuntGroupMember.NewRow
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID, False)) = Guid.NewGuid
                 drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
                 drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
                 drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False)) = LNO
@@ -480,7 +480,7 @@ Partial Public Class SwitchSync
             If LNO = 1 Then
                 drHuntGroup = dirSwitchHuntGroup.NewRow
                 DirectoryHuntGroupGUID = Guid.NewGuid
-                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
+                drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.GUID, False)) = DirectoryHuntGroupGUID
                 drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.DirectoryUidGUID, False)) = DirectoryuidGuid
                 drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.SwitchGUID, False)) = switchGUID
                 drHuntGroup(objSwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Name, False)) = hgid
@@ -493,7 +493,7 @@ Partial Public Class SwitchSync
                 'Create hunt group member
                 dtSwitchHuntGroupMember = Me.GetSwitchHuntGroupMember_Blank
                 drHuntGroupMember = dtSwitchHuntGroupMember.NewRow
-                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupMemberGUID, False)) = Guid.NewGuid
+                drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.GUID, False)) = Guid.NewGuid
                 drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = DirectoryHuntGroupGUID
                 drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.DirectoryUIDGUID, False)) = DirectoryuidGuid
                 drHuntGroupMember(objSwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position, False)) = LNO

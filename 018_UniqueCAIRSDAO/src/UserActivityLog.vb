@@ -544,17 +544,17 @@ Public Class UserActivityLog
             Select Case dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Name)).ToString()
 
                 Case "Activity_Log_Directory_Path"
-                    m_LogPath = dr(SysSettng.Fn(Schema.SystemSettings.Fields.Value)).ToString()
+                    m_LogPath = dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Value)).ToString()
                 Case "Max_Activity_Log_Size_MB"
-                    m_MaxDBSize = CInt(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Value)).ToString())
+                    m_MaxDBSize = CInt(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Value)).ToString())
                 Case "Max_Days_To_Keep_Activity_Log"
-                    m_MaxDays = CInt(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Value)).ToString())
+                    m_MaxDays = CInt(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Value)).ToString())
                 Case "Min_Days_To_Keep_Activity_Log"
-                    m_MinDays = CInt(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Value)).ToString())
+                    m_MinDays = CInt(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Value)).ToString())
                 Case "Disable_All_Activity_Logging"
                     ' The logging flag falls back to False when the value cannot be read as a
                     ' Boolean.
-                    m_DisableLogging = ConvHelper.TryBoolean(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Value)), False)
+                    m_DisableLogging = ConvHelper.TryBoolean(dr(SysSettng.Fn(Schema.SystemSettings.Fields.Setting_Value)), False)
                 Case Else
                     'Do nothing
             End Select

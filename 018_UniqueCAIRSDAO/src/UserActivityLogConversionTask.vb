@@ -52,9 +52,9 @@ Public Class UserActivityLogConversionTask
         ' again.
         Dim dtTask As DataTable = Me.DoSelectWithoutDisplay(schUserActivityLogConversionTask.TableName, New Utilities.Search.Item(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Status), "=", CAIRS.Common.Schema.UserActivityLogConversionTask.Status.Pending, DbType.Byte))
 
-        Dim colUserActivityLogConversionGUID As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.User_ActivityLog_Conversion_Task_ID)).Ordinal
-        Dim colStart_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Start_Date)).Ordinal
-        Dim colEnd_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.End_Date)).Ordinal
+        Dim colUserActivityLogConversionGUID As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.GUID)).Ordinal
+        Dim colStart_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Activity_Start_Date)).Ordinal
+        Dim colEnd_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Activity_End_Date)).Ordinal
         Dim colRecords_Per_Iteration As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Records_To_Process_Per_Iteration)).Ordinal
         Dim colTask_Name As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Task_Name)).Ordinal
         Dim colIs_Recurring_Task As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Is_Recurring_Task)).Ordinal
@@ -173,7 +173,7 @@ Public Class UserActivityLogConversionTask
 
                 ' A run with per-record failures is still recorded as Completed. Only an
                 ' exception that escapes the loop or the final delete records Abort.
-                lastStatus = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.Completed
+                lastStatus = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.Complete
 
             Catch ex As Exception
                 ' The message includes the stack trace. It is cut to the column's maximum
@@ -283,7 +283,7 @@ Public Class UserActivityLogConversionTask
         Dim drDetail As DataRow = dtDetail.NewRow()
 
         With drDetail
-            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.User_ActivityLog_Conversion_Task_Detail_ID)) = Guid.NewGuid
+            .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.GUID)) = Guid.NewGuid
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.UserActivityLogConversionTaskGUID)) = p_UserActivityLogConversionTaskGUID
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Last_Status)) = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.InProgress
             .Item(schUserActivityLogConversionTaskDetail.Fn(CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.Fields.Status_Message)) = DBNull.Value

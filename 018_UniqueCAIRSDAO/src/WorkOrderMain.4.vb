@@ -308,7 +308,7 @@ Partial Public Class WorkOrderMain
 
     Private Sub Do_HoldList(ByVal p_modelState As ModelState)
         ' The hold list is the InProcess status, excluding trouble tickets.
-        DoListByStatus(p_modelState, Schema.WorkOrderMain.CurrentStatus.InProcess)
+        DoListByStatus(p_modelState, DTO.Table.WorkOrderMain.CurrentStatus.OnHold)
     End Sub
     ''' <summary>
     ''' Trouble list for orders on hold
@@ -316,7 +316,7 @@ Partial Public Class WorkOrderMain
     ''' <param name="p_modelState"></param>
     ''' <remarks></remarks>
     Private Sub Do_TroubleOnHold(ByVal p_modelState As ModelState)
-        DoListByStatus(p_modelState, Schema.WorkOrderMain.CurrentStatus.InProcess, True)
+        DoListByStatus(p_modelState, DTO.Table.WorkOrderMain.CurrentStatus.OnHold, True)
         ChangeCaptionOrderToTrouble(p_modelState)
     End Sub
 

@@ -94,10 +94,9 @@ namespace Infragistics.Win.UltraWinToolbars
         internal Image SmallImage { get { return small?.Appearance.Image as Image; } }
     }
 
-    public class ToolClickEventArgs : EventArgs
+    public class ToolClickEventArgs : ToolEventArgs
     {
-        public ToolClickEventArgs(ToolBase tool, object listToolItem) { Tool = tool; ListToolItem = listToolItem; }
-        public ToolBase Tool { get; }
+        public ToolClickEventArgs(ToolBase tool, object listToolItem) : base(tool) { ListToolItem = listToolItem; }
         public object ListToolItem { get; }
     }
 

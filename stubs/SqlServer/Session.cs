@@ -167,6 +167,7 @@ namespace SqlServerStandIn
                     case "TD726": return new TdsException(3726, m);
                     case "TD828": return new TdsException(1828, m);
                     case "TD921": return new TdsException(1921, m);
+                    case "TD913": return new TdsException(1913, m);
                     case "42701": return new TdsException(2705, "Column names in each table must be unique. " + m);
                     case "42710": return new TdsException(2714, "There is already an object named '" + Quoted(m) + "' in the database.");
                     case "42P07": return new TdsException(2714, "There is already an object named '" + Quoted(m) + "' in the database.");

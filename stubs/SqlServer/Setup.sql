@@ -72,6 +72,15 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = citext, RIGHTARG = citext, FUNCTION = sys.tds_concat);
   END IF;
 END $$;
+-- datetime + and - a number: that many days (fractions too), as SQL Server converts the number to a datetime
+CREATE OR REPLACE FUNCTION sys.tds_date_add(timestamp, numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS $f$ SELECT $1 + $2 * INTERVAL '1 day' $f$;
+CREATE OR REPLACE FUNCTION sys.tds_date_sub(timestamp, numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS $f$ SELECT $1 - $2 * INTERVAL '1 day' $f$;
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '-' AND oprleft = 'timestamp'::regtype AND oprright = 'numeric'::regtype) THEN
+    CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = numeric, FUNCTION = sys.tds_date_sub);
+    CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = numeric, FUNCTION = sys.tds_date_add);
+  END IF;
+END $$;
 CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT clock_timestamp()::timestamp(3)';
 CREATE OR REPLACE FUNCTION getutcdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT (clock_timestamp() AT TIME ZONE ''utc'')::timestamp(3)';
 CREATE OR REPLACE FUNCTION sysdatetime() RETURNS timestamp LANGUAGE sql AS 'SELECT clock_timestamp()::timestamp';
@@ -330,18 +339,48 @@ BEGIN
 END $$;
 -- CREATE INDEX on a view goes on the table the view reads (its unique keys then ignore NULLs, as PostgreSQL's do)
 CREATE OR REPLACE FUNCTION sys.tds_create_index(tbl text, create_sql text) RETURNS void LANGUAGE plpgsql AS $$
-DECLARE r regclass := to_regclass(tbl); base regclass; n integer;
+DECLARE r regclass := to_regclass(tbl); base regclass; n integer; msg text;
 BEGIN
-  IF r IS NOT NULL AND (SELECT relkind FROM pg_class WHERE oid = r) = 'v' THEN
-    SELECT count(DISTINCT d.refobjid), min(d.refobjid::regclass::text)::regclass INTO n, base
-      FROM pg_rewrite w JOIN pg_depend d ON d.objid = w.oid AND d.classid = 'pg_rewrite'::regclass AND d.refclassid = 'pg_class'::regclass
-      WHERE w.ev_class = r AND d.refobjid <> r;
-    IF n = 1 THEN
-      EXECUTE regexp_replace(create_sql, '\mON\s+' || regexp_replace(tbl, '([^A-Za-z0-9_])', '\\\1', 'g'), 'ON ' || base::text, 'i');
-      RETURN;
+  BEGIN
+    IF r IS NOT NULL AND (SELECT relkind FROM pg_class WHERE oid = r) = 'v' THEN
+      SELECT count(DISTINCT d.refobjid), min(d.refobjid::regclass::text)::regclass INTO n, base
+        FROM pg_rewrite w JOIN pg_depend d ON d.objid = w.oid AND d.classid = 'pg_rewrite'::regclass AND d.refclassid = 'pg_class'::regclass
+        WHERE w.ev_class = r AND d.refobjid <> r;
+      IF n = 1 THEN
+        EXECUTE regexp_replace(create_sql, '\mON\s+' || regexp_replace(tbl, '([^A-Za-z0-9_])', '\\\1', 'g'), 'ON ' || base::text, 'i');
+        RETURN;
+      END IF;
     END IF;
+    EXECUTE create_sql;
+  EXCEPTION WHEN duplicate_table THEN
+    -- SQL Server's message for an index name already used (error 1913)
+    GET STACKED DIAGNOSTICS msg = MESSAGE_TEXT;
+    RAISE EXCEPTION 'The operation failed because an index or statistics with name ''%'' already exists on table ''%''.',
+      sys.tds_name(substring(msg from '"([^"]*)"')), sys.tds_name(trim(both '"' from tbl)) USING ERRCODE = 'TD913';
+  END;
+END $$;
+-- views that a DROP VIEW or DROP TABLE took with it (PostgreSQL can't keep a view whose source is gone; SQL Server keeps it,
+-- failing until the source is back): a later DROP VIEW of one of them succeeds, as it would there
+CREATE TABLE IF NOT EXISTS sys.tds_dropped_views (lname text PRIMARY KEY);
+CREATE OR REPLACE FUNCTION sys.tds_note_dependent_views(r regclass) RETURNS void LANGUAGE sql AS $$
+  WITH RECURSIVE deps(oid) AS (
+    SELECT w.ev_class FROM pg_depend d JOIN pg_rewrite w ON w.oid = d.objid
+      WHERE d.classid = 'pg_rewrite'::regclass AND d.refclassid = 'pg_class'::regclass AND d.refobjid = r AND w.ev_class <> r
+    UNION
+    SELECT w.ev_class FROM deps JOIN pg_depend d ON d.refobjid = deps.oid AND d.classid = 'pg_rewrite'::regclass AND d.refclassid = 'pg_class'::regclass
+      JOIN pg_rewrite w ON w.oid = d.objid WHERE w.ev_class <> deps.oid)
+  INSERT INTO sys.tds_dropped_views SELECT DISTINCT c.relname FROM pg_class c WHERE c.oid IN (SELECT oid FROM deps) ON CONFLICT DO NOTHING $$;
+CREATE OR REPLACE FUNCTION sys.tds_drop_view(vw text, if_exists boolean) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE r regclass := to_regclass(vw); l text := trim(both '"' from vw);
+BEGIN
+  IF r IS NULL THEN
+    IF EXISTS (SELECT 1 FROM sys.tds_dropped_views WHERE lname = l) THEN DELETE FROM sys.tds_dropped_views WHERE lname = l; RETURN; END IF;
+    IF if_exists THEN RETURN; END IF;
+    RAISE EXCEPTION 'Cannot drop the view ''%'', because it does not exist or you do not have permission.', sys.tds_name(l) USING ERRCODE = 'TD701';
   END IF;
-  EXECUTE create_sql;
+  PERFORM sys.tds_note_dependent_views(r);
+  DELETE FROM sys.tds_dropped_views WHERE lname = l;
+  EXECUTE format('DROP VIEW %s CASCADE', r);
 END $$;
 -- DROP TABLE as SQL Server does it: views that read the table go, a table that foreign keys reference stays
 CREATE OR REPLACE FUNCTION sys.tds_drop_table(tbl text, if_exists boolean) RETURNS void LANGUAGE plpgsql AS $$
@@ -354,6 +393,7 @@ BEGIN
   IF EXISTS (SELECT 1 FROM pg_constraint WHERE contype = 'f' AND confrelid = r AND conrelid <> r) THEN
     RAISE EXCEPTION 'Could not drop object ''%'' because it is referenced by a FOREIGN KEY constraint.', trim(both '"' from tbl) USING ERRCODE = 'TD726';
   END IF;
+  PERFORM sys.tds_note_dependent_views(r);
   EXECUTE format('DROP TABLE %s CASCADE', r);
 END $$;
 -- ALTER VIEW: replaced in place, or made again where its columns changed (views that read it go, as they would fail)

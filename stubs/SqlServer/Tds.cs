@@ -236,7 +236,9 @@ namespace SqlServerStandIn
                     { long hi = r.ReadInt32(); uint lo = r.ReadUInt32(); return ((hi << 32) | lo) / 10000m; }
                 default: // DateTimN
                     if (len == 4) { int d = r.ReadUInt16(); int m = r.ReadUInt16(); return Base1900.AddDays(d).AddMinutes(m); }
-                    { int d = r.ReadInt32(); uint t = r.ReadUInt32(); return Base1900.AddDays(d).AddTicks((long)Math.Round(t * 10000000.0 / 300.0)); }
+                    // datetime counts 1/300 s; to the millisecond, as datetime columns keep it here (timestamp(3)), so that a value
+                    // read back and sent again (a concurrency check) still equals the stored one
+                    { int d = r.ReadInt32(); uint t = r.ReadUInt32(); return Base1900.AddDays(d).AddMilliseconds(Math.Round(t * 1000.0 / 300.0)); }
             }
         }
 

@@ -239,6 +239,15 @@ namespace SqlServerStandIn
                         Declared(v, alter);
                         return alter;
                     }
+                case DropViewStatement dv:
+                    {
+                        // SQL Server drops a view that other views read (they fail until it is back); so does sys.tds_drop_view
+                        Walk(dv);
+                        var block8 = new BlockStep();
+                        foreach (var o in dv.Objects)
+                            block8.Steps.Add(new SqlStep { Sql = "SELECT sys.tds_drop_view(" + Lit(Emit(o)) + ", " + (dv.IsIfExists ? "true" : "false") + ")", Silent = true });
+                        return block8;
+                    }
                 case DropTableStatement dt:
                     {
                         // SQL Server drops a table that views read (they fail until it is back), not one that foreign keys reference
@@ -407,7 +416,7 @@ namespace SqlServerStandIn
             {
                 var d = new Dictionary<string, string>();
                 foreach (var tk in tokens)
-                    if (tk.TokenType == TSqlTokenType.Identifier || tk.TokenType == TSqlTokenType.QuotedIdentifier)
+                    if (tk.TokenType == TSqlTokenType.Identifier || tk.TokenType == TSqlTokenType.QuotedIdentifier || tk.TokenType == TSqlTokenType.AsciiStringOrQuotedIdentifier)
                     {
                         var name = Unquote(tk);
                         d[name.ToLowerInvariant()] = name;
@@ -886,13 +895,15 @@ namespace SqlServerStandIn
                         }
                         return i;
                     }
-                case TSqlTokenType.Identifier: case TSqlTokenType.QuotedIdentifier:
+                case TSqlTokenType.Identifier: case TSqlTokenType.QuotedIdentifier: case TSqlTokenType.AsciiStringOrQuotedIdentifier:
                     {
+                        // "x" (AsciiStringOrQuotedIdentifier) is a name: the parser runs with QUOTED_IDENTIFIER on, as SqlClient sets it
                         var name = Unquote(tk);
                         if (name.Equals("dbo", StringComparison.OrdinalIgnoreCase) && Is(Next(i), ".")) return Next(i);
                         if (tk.TokenType == TSqlTokenType.Identifier && name.Equals("ROWGUIDCOL", StringComparison.OrdinalIgnoreCase)) return i;
                         if (_funcTokens.Contains(i)) { sb.Append(name.ToLowerInvariant()); return i; }
-                        if (_identTokens.Contains(i) || tk.TokenType == TSqlTokenType.QuotedIdentifier) { sb.Append(Ident(name)); return i; }
+                        if (tk.TokenType == TSqlTokenType.AsciiStringOrQuotedIdentifier && !_identTokens.Contains(i)) { sb.Append(Lit(name)); return i; } // a string (QUOTED_IDENTIFIER OFF)
+                        if (_identTokens.Contains(i) || tk.TokenType != TSqlTokenType.Identifier) { sb.Append(Ident(name)); return i; }
                         sb.Append(tk.Text); return i;
                     }
             }
@@ -903,7 +914,7 @@ namespace SqlServerStandIn
         static string Unquote(TSqlParserToken tk)
         {
             var s = tk.Text;
-            if (tk.TokenType == TSqlTokenType.QuotedIdentifier && s.Length >= 2)
+            if ((tk.TokenType == TSqlTokenType.QuotedIdentifier || tk.TokenType == TSqlTokenType.AsciiStringOrQuotedIdentifier) && s.Length >= 2)
                 return s[0] == '[' ? s.Substring(1, s.Length - 2).Replace("]]", "]") : s.Substring(1, s.Length - 2).Replace("\"\"", "\"");
             return s;
         }

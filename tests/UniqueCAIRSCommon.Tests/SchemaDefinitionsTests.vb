@@ -65,4 +65,16 @@ Public Class SchemaDefinitionsTests
         Assert.Contains("(0) AS Precedence", sql)
     End Sub
 
+    ''' <summary>
+    ''' The managed-subscriber list reads the organization's TCO association row the resolved TCO
+    ''' comes from, under the name its Fields give it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheResolvedTCOViewCarriesItsAssociationRow()
+        Dim resolved As New View.SubscribersTCOResolved
+        Dim sql As String = resolved.CreateViewSelectQueryText(DBField.EnumDBType.SQLServer)
+        Assert.Contains("OrgTCOAssoc.GUID as SubscriberManagerAssocGuid FROM ", sql)
+        Assert.NotNull(resolved.AdditionalViewFieldItem(View.SubscribersTCOResolved.AdditionalFields.SubscriberManagerAssocGuid))
+    End Sub
+
 End Class

@@ -169,6 +169,15 @@ Partial Public Class AddModifyDisplayControl
         End Get
     End Property
 
+    ''' <summary>True when the user changed the record; updateData first commits the edit in progress to the record.</summary>
+    Public ReadOnly Property HasChanges(ByVal updateData As Boolean) As Boolean
+        Get
+            If m_hasChanges Then Return True
+            If updateData Then m_grid.UpdateData()
+            Return PrimaryDataRow IsNot Nothing AndAlso PrimaryDataRow.RowState = DataRowState.Modified
+        End Get
+    End Property
+
     ''' <summary>True when the user changed the record since it was loaded or saved.</summary>
     Public Property HasChanges As Boolean
         Get
@@ -404,12 +413,16 @@ Partial Public Class AddModifyDisplayControl
     End Property
 
     ''' <summary>The value in the cell being edited (else the record's value).</summary>
-    Public ReadOnly Property CurrentCellValue(ByVal fieldName As String) As Object
+    Public Property CurrentCellValue(ByVal fieldName As String) As Object
         Get
             Dim cell As UltraGridCell = GridCell(fieldName)
             If cell IsNot Nothing AndAlso cell Is m_grid.ActiveCell AndAlso cell.IsInEditMode Then Return cell.Text
             Return CurrentFieldValue(fieldName)
         End Get
+        Set(value As Object)
+            ' Setting it writes the record's field, which the grid shows.
+            CurrentFieldValue(fieldName) = value
+        End Set
     End Property
 
     ''' <summary>Sets the key of a record the record refers to (e.g. its parent); allowEdit lets the user change it.</summary>

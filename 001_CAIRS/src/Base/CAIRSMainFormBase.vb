@@ -53,6 +53,18 @@ Public Class CAIRSMainFormBase
         End If
     End Sub
 
+    ''' <summary>Shows a sub form kept in a field, creating it (New T) when the field holds none or a closed one.</summary>
+    Protected Sub CreateAndShowSubForm(Of T As {Form, New})(ByRef subForm As T)
+        CreateAndShowSubForm(subForm, Function() New T())
+    End Sub
+
+    ''' <summary>Shows a sub form kept in a field, creating it with createForm when the field holds none or a closed one.</summary>
+    Protected Sub CreateAndShowSubForm(Of T As Form)(ByRef subForm As T, ByVal createForm As Func(Of T))
+        If subForm Is Nothing OrElse subForm.IsDisposed Then subForm = createForm()
+        ShowSubForm(subForm)
+        subForm.BringToFront()
+    End Sub
+
     ''' <summary>The form that is printed: the active MDI child, else this window.</summary>
     Protected Function PrintChildForm() As Form
         If Me.ActiveMdiChild IsNot Nothing Then Return Me.ActiveMdiChild

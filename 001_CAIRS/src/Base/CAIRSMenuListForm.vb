@@ -406,6 +406,13 @@ Public Class CAIRSMenuListForm
         Return Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(PrimaryKeyFieldName).Value)
     End Function
 
+    ''' <summary>The key of the n-th selected row (Guid.Empty when there is no such row).</summary>
+    Protected Function SelectedGuidInRow(ByVal selectedIndex As Integer) As Guid
+        Dim selected = GetUltraGrid().Selected.Rows
+        If selectedIndex < 0 OrElse selectedIndex >= selected.Count Then Return Guid.Empty
+        Return SelectedGuidInRow(selected(selectedIndex))
+    End Function
+
     Protected Function SelectedGuid() As Guid
         Return SelectedGuidInRow(SelectedRow())
     End Function

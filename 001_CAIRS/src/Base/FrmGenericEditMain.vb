@@ -530,7 +530,11 @@ Partial Public Class FrmGenericEditMain
     End Sub
 
     Public Sub EnableRibbonActionsByGroup(ByVal toolbar As UltraToolbar, ByVal groupCaption As String, ByVal enabled As Boolean)
-        For Each tab As Infragistics.Win.UltraWinToolbars.RibbonTab In toolbar.UltraToolbarsManager1.Ribbon.Tabs
+        EnableRibbonActionsByGroup(toolbar.UltraToolbarsManager1, groupCaption, enabled)
+    End Sub
+
+    Public Sub EnableRibbonActionsByGroup(ByVal toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal groupCaption As String, ByVal enabled As Boolean)
+        For Each tab As Infragistics.Win.UltraWinToolbars.RibbonTab In toolbarsManager.Ribbon.Tabs
             For Each group As Infragistics.Win.UltraWinToolbars.RibbonGroup In tab.Groups
                 If group.Caption <> groupCaption AndAlso group.Key <> groupCaption Then Continue For
                 For Each tool As Infragistics.Win.UltraWinToolbars.ToolBase In group.Tools

@@ -266,6 +266,16 @@ Public Class FrmGenericListDetails
         EditRecord_DoEdit(GuidHelper.ObjectToGuid(rowManager.RelatedUltraDataRow(field)))
     End Sub
 
+    ''' <summary>Opens a record in the edit window; Guid.Empty opens the window on a new record.</summary>
+    Public Overridable Sub EditRecord(ByVal recordGuid As Guid)
+        If recordGuid <> Guid.Empty Then
+            EditRecord_DoEdit(recordGuid)
+            Exit Sub
+        End If
+        Dim frm As FrmGenericEditMain = CreateNewEditForm()
+        If frm IsNot Nothing Then frm.ShowAddNewForm()
+    End Sub
+
     Protected Overridable Function EditRecord_DoEdit(ByVal recordGuid As Guid) As Boolean
         If recordGuid = Guid.Empty Then Return False
         Dim frm As FrmGenericEditMain = CreateNewEditForm()

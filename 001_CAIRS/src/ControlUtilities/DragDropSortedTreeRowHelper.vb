@@ -170,7 +170,7 @@ Public Class DragDropSortedTreeRowHelper
         If newRowPosition > 0 Then
             ' Uses the sibling just before the new row in the same parent collection.
             Dim prevRowMngr As UniqueRowManager = Me.m_treeData.GetRowManager(newRowManager.RelatedUltraDataRow.ParentCollection(newRowPosition - 1))
-            Dim currentSortOrder As Integer = CInt(prevRowMngr.Fields(Me.m_e.FnSortOrder))
+            Dim currentSortOrder As Integer = CInt(prevRowMngr.Item(Me.m_e.FnSortOrder))
             nextSortOrderNumber = currentSortOrder
         End If
 

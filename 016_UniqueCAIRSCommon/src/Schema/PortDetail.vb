@@ -23,6 +23,7 @@ Partial Public Class PortDetail
         Do_Not_Sync
         Channel
         Notes
+        IsLocked
     End Enum
 
     Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
@@ -68,6 +69,7 @@ Partial Public Class PortDetail
         ' At two characters, Channel holds at most two characters per port.
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Channel.ToString, False, GetType(System.String), 2, DbFieldDefault.DefaultField, , , , "Used track multiple channels of same Port."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Notes.ToString, False, GetType(System.String), 150, DbFieldDefault.DefaultField))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.IsLocked.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.DefaultField, , , , "If set, the switch sync keeps the port as it is."))
         Return m_DbFields
     End Function
 
@@ -176,6 +178,7 @@ Partial Public Class PortDetail
     Enum StartOption
         [ON] = 0
         [OFF] = 1
+        UserDefined = 2
     End Enum
 
     ''' <summary>

@@ -103,6 +103,7 @@ Partial Public Class Site
 
         '2015-11-04 - EWSD REF -- Adding new fields for inventory part
         m_DbFields.Add(New DBField(TableName, Fields.Cxgrp.ToString, False, GetType(String), 20, DbFieldDefault.LeaveAlone, , , , "CXGRP Switch Value associated to site, (EWSD ONLY)"))
+        m_DbFields.Add(New DBField(TableName, Fields.Holidayset.ToString, False, GetType(String), 50, DbFieldDefault.LeaveAlone, , , , "Holiday set of the site."))
 
         Return m_DbFields
     End Function
@@ -325,6 +326,8 @@ Partial Public Class Site
         <AvailableInMetaData()>
         <[ReadOnly](True)>
         Cxgrp
+        ''' <summary> Holiday set of the site, listed with the site by the site lists </summary>
+        Holidayset
     End Enum
 
     ''' <summary> Extra Fields for Site </summary>

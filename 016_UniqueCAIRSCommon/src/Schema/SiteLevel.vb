@@ -106,6 +106,11 @@ Partial Public Class SiteLevel
         End Get
     End Property
 
+    ''' <summary>Model-state keys of the site level actions: NextSiteLevel is the level number the insert-begin proposes (018 SiteLevel).</summary>
+    Public Enum KeyFields
+        NextSiteLevel
+    End Enum
+
     ''' <summary>
     ''' Member names are the field names used by GetFields and the lookups.
     ''' </summary>

@@ -312,6 +312,8 @@ Namespace Schema
             ' (0 to 255).
             m_DbFields.Add(New DBField(TableName, Fields.Card_Type.ToString, False, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This marks the card type of of the card this PORT is assigned to, whether it is Analog, Digital, IP, etc.") With {.DropdownManager = New DBField.DropdownManagerClass(GetType(PortDetail.CardType))})
             m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 50, DbFieldDefault.MagicDefault, p_fieldDescription:="This is the name of the card powering this PORT in the switch"))
+            ' The start option the switch reports for the port (a PortDetail.StartOption value).
+            m_DbFields.Add(New DBField(TableName, Fields.NewPortStart.ToString, False, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="The start option of this PORT in the switch."))
 
             Return m_DbFields
         End Function
@@ -352,6 +354,7 @@ Namespace Schema
             Port_Name
             Card_Type
             Card_Name
+            NewPortStart
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

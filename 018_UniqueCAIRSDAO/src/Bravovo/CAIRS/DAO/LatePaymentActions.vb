@@ -198,7 +198,7 @@ Public Class LatePaymentActions
                     '   Load the individual's information
                     log.UpdateMessage(logMessage & "Loading related subscriber record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
                     Dim schSubMain As Schema.SubscriberMain = docLatePayment.FieldSubcriber.SchSubcriber
-                    Dim dtSub As DataTable = DoSelectWithoutDisplay(schSubMain.TableName, New Search.Item(schSubMain.Fn(Schema.SubscriberMain.Fields.SubscriberGUID), "=", guidSubscriber, DbType.Guid))
+                    Dim dtSub As DataTable = DoSelectWithoutDisplay(schSubMain.TableName, New Search.Item(schSubMain.Fn(Schema.SubscriberMain.Fields.GUID), "=", guidSubscriber, DbType.Guid))
                     ' The subscriber row must exist. Rows(0) throws on an empty table and ends the
                     ' whole run.
                     docLatePayment.FieldSubcriber.RelatedDataRow = dtSub.Rows(0)
@@ -207,12 +207,12 @@ Public Class LatePaymentActions
                     Dim schResolvedOfficer As New Schema.View.SubCommandingOfficerResolved
                     ' When the resolved view gives no officer, the officer row is not reloaded
                     ' here.
-                    Dim guidOfficer As Guid = GuidHelper.ObjectToGuid(helpDao.ExecuteScalarByRecord(schResolvedOfficer.ViewName, schResolvedOfficer.FnAdditional(Schema.View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficer), guidSubscriber, schResolvedOfficer.Fn(Schema.SubscriberMain.Fields.SubscriberGUID)))
+                    Dim guidOfficer As Guid = GuidHelper.ObjectToGuid(helpDao.ExecuteScalarByRecord(schResolvedOfficer.ViewName, schResolvedOfficer.FnAdditional(Schema.View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficer), guidSubscriber, schResolvedOfficer.Fn(Schema.SubscriberMain.Fields.GUID)))
 
                     '   Load the individusl's commanding officer
                     If guidOfficer <> Guid.Empty Then
                         Dim schOfficerMain As Schema.CommandingOfficer = docLatePayment.FieldCommandingOfficer.SchOfficer
-                        Dim dtOfficer As DataTable = DoSelectWithoutDisplay(schOfficerMain.TableName, New Search.Item(schOfficerMain.Fn(Schema.CommandingOfficer.Fields.CommandingOfficerGuid), "=", guidOfficer, DbType.Guid))
+                        Dim dtOfficer As DataTable = DoSelectWithoutDisplay(schOfficerMain.TableName, New Search.Item(schOfficerMain.Fn(Schema.CommandingOfficer.Fields.GUID), "=", guidOfficer, DbType.Guid))
                         docLatePayment.FieldCommandingOfficer.RelatedDataRow = dtOfficer.Rows(0)
                     End If
 
@@ -295,13 +295,13 @@ Public Class LatePaymentActions
         Dim schHistory As New Schema.LatePaymentActionHistory
         Dim dtHistory As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(schHistory)
         ' The history row points at the action definition by its guid, not at the days threshold.
-        Dim guidActionId As Guid = drLate.Item(schLateActions.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentGuid))
+        Dim guidActionId As Guid = drLate.Item(schLateActions.Fn(Common.Schema.LatePaymentActions.Fields.GUID))
 
         Dim drHistory As DataRow = dtHistory.NewRow
-        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.LatePaymentActionHistoryGUID)) = Guid.NewGuid
+        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.GUID)) = Guid.NewGuid
         ' Now() records local server time.
         drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.DateLatePaymentActioned)) = Now()
-        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.AccountGUID)) = acctGuid
+        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID)) = acctGuid
         drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.LatePaymentGUID)) = guidActionId
         dtHistory.Rows.Add(drHistory)
 
@@ -358,7 +358,7 @@ Public Class LatePaymentActions
 
             '   Subscriber guid
             ManageOverdueAccounts__GenerateWorkOrder_AddModelItem(modelCreate, schWorkOrders.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberGUID),
-                                                                  .RelatedDataRow, .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.SubscriberGUID))
+                                                                  .RelatedDataRow, .SchSubcriber.Fn(Common.Schema.SubscriberMain.Fields.GUID))
 
             '   Subscriber first name
             ManageOverdueAccounts__GenerateWorkOrder_AddModelItem(modelCreate, schWorkOrders.Fn(Common.Schema.WorkOrderMain.Fields.SubscriberFirstName),
@@ -510,7 +510,7 @@ Public Class LatePaymentActions
                     Dim modelHistory As New Utilities.ModelState("")
                     modelHistory.HashTable.Item(Schema.Shared.Fields.GUID.ToString) = acctGuid
                     ' The history is ordered newest first. The filter below depends on that order.
-                    Me.DoList(modelHistory, "LatePaymentHistory.List", schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.AccountGUID), " ORDER BY " & schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.DateLatePaymentActioned) & " DESC ")
+                    Me.DoList(modelHistory, "LatePaymentHistory.List", schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID), " ORDER BY " & schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.DateLatePaymentActioned) & " DESC ")
                     Dim dsHistory As DataSet = DirectCast(modelHistory.HashTable.Item("DataSet"), DataSet)
                     If ADOMod.IsDatasetWithRows(dsHistory) = True Then
                         Dim dtHist As DataTable = dsHistory.Tables(0)
@@ -561,7 +561,7 @@ Public Class LatePaymentActions
                 If forCommandingOfficer = True Then
                     If Not docLatePayment Is Nothing AndAlso Not docLatePayment.FieldCommandingOfficer Is Nothing Then
                         With docLatePayment.FieldCommandingOfficer
-                            Dim fieldEmail As String = .SchOfficer.Fn(Common.Schema.CommandingOfficer.Fields.CommandingOfficerEmailAddress)
+                            Dim fieldEmail As String = .SchOfficer.Fn(Common.Schema.CommandingOfficer.Fields.EMail_Address)
                             If Not .RelatedDataRow Is Nothing Then
                                 emailAddress = .RelatedDataRow(fieldEmail).ToString
                             End If
@@ -608,7 +608,7 @@ Public Class LatePaymentActions
         Dim dtEmail As DataTable = DoSelectWithoutDisplay(schEmail.TableName, New Search.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.LatePaymentNoticeID), "=", docGuid, DbType.Guid))
         ' The notice row must exist. Rows(0) throws when the guid matches no row.
         Dim drEmail As DataRow = dtEmail.Rows(0)
-        Dim emailSubject As String = Utilities.StringManip.ObjectToCStr(drEmail.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.LatePaymentNoticeEMailSubject)))
+        Dim emailSubject As String = Utilities.StringManip.ObjectToCStr(drEmail.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.Email_Subject)))
 
         ' An empty subject falls back to the notice name.
         If emailSubject = String.Empty Then

@@ -57,7 +57,7 @@ Namespace Global.Unique.CAIRS.DAO
 
     Protected Overrides Sub DoSelect(p_modelState As Utilities.ModelState)
 			Dim p_SearchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-			p_SearchGroup.AddItemToSearch(New Utilities.Search.Item(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupMemberGUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+			p_SearchGroup.AddItemToSearch(New Utilities.Search.Item(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 			Dim p_ds As DataSet = MyBase.DoList_WithSearch(p_modelState, p_SearchGroup)
 			' Add fails if the state already holds a "DataSet" entry.
 			p_modelState.HashTable.Add("DataSet", p_ds)
@@ -161,7 +161,7 @@ Namespace Global.Unique.CAIRS.DAO
 			p_modelState.HashTable.Add("DataSet", p_DS)
 			ProcessRequest(p_modelState, m_userPrivs)
 
-			DoDirLinePropertyUpdates(record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.DirectoryLineGUID, False)), record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupMemberGUID, False)))
+			DoDirLinePropertyUpdates(record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.DirectoryLineGUID, False)), record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.GUID, False)))
 
 		End Sub
 
@@ -169,7 +169,7 @@ Namespace Global.Unique.CAIRS.DAO
 			' A record that is not in the switch carries data only on the stored side, so values
 			' are read from the "_CAIRS" columns.
 			Dim p_GUID As Guid = record("SwitchHuntGroupMemberHiPathGUID_CAIRS")
-			Dim p_SwitchHuntGroupMemberHiPathGUID_Switch As Guid = record(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupMemberGUID.ToString & "_CAIRS")
+			Dim p_SwitchHuntGroupMemberHiPathGUID_Switch As Guid = record(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.GUID.ToString & "_CAIRS")
 			Dim p_modelState As New Utilities.ModelState("SwitchHuntGroupMember.DELETE")
 			p_modelState.HashTable.Add("GUID", p_GUID)
 			
@@ -229,7 +229,7 @@ Namespace Global.Unique.CAIRS.DAO
 
 			command.AddRawSQLText("DELETE FROM " & SwitchHuntGroup.TableName)
 			command.AddRawSQLText(" WHERE ")
-			command.AddSQLExpression(SwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroupHiPath.Fields.SwitchHuntGroupGUID, False), "=", switchHuntGroupGUID, DbType.Guid)
+			command.AddSQLExpression(SwitchHuntGroup.Fn(Common.Schema.SwitchHuntGroupHiPath.Fields.GUID, False), "=", switchHuntGroupGUID, DbType.Guid)
 
 			Return command.BuildDbCommand(True)
 		End Function
@@ -258,7 +258,7 @@ Namespace Global.Unique.CAIRS.DAO
 			p_modelState.ActionKey = "SwitchHuntGroupMember.UPDATE"
 			ProcessRequest(p_modelState, m_userPrivs)
 
-			DoDirLinePropertyUpdates(record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.DirectoryLineGUID, False)), record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.SwitchHuntGroupMemberGUID, False)))
+			DoDirLinePropertyUpdates(record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.DirectoryLineGUID, False)), record(p_SwitchHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMemberHiPath.Fields.GUID, False)))
 		End Sub
 		Private Sub DoDirLinePropertyUpdates (ByVal dirlineGUID As Guid, ByVal switchHuntGroupGUID As Guid)
 
