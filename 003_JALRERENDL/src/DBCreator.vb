@@ -213,6 +213,9 @@ Public Class DBCreator
             If createDbMsg <> String.Empty Then
                 result &= vbCrLf & createDbMsg + vbCrLf
             End If
+            If sFailedToCreateThese <> String.Empty Then
+                result &= vbCrLf & sFailedToCreateThese & vbCrLf
+            End If
 
             Dim v3 As New CAIRSDBDefaults(DBConnection.EnumDBType.SQLServer, m_DBConStr)
 
