@@ -104,7 +104,7 @@ Public NotInheritable Class SwitchFeatureConvert
         'get all switch features for this category
         Dim hybridAnalogButon As Boolean = False
         Dim switchType As Guid = m_confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.DeviceType, DataRowVersion.Current)
-        Dim buttonType As View.ConfiguredSetButton.ConfiguredSetButtonType = CInt(m_confSet.GetButtonValue(View.ConfiguredSetButton.Fields.ButtonType _
+        Dim buttonType As View.ConfiguredSetButton.ConfiguredSetButtonType = CInt(m_confSet.GetButtonValue(View.ConfiguredSetButton.Fields.Button_Type _
                                                                                                      , btnNumber _
                                                                                                      , btnType _
                                                                                                      , btnChannel _
@@ -182,7 +182,7 @@ Public NotInheritable Class SwitchFeatureConvert
         End If
         ' Only 5ESS sets can show the prompt, and only when CheckIfComplete reports missing
         ' answers. Every other switch takes the feature string without asking.
-        If m_confSet.SwitchType = Switch.SwitchType.S5ESS Then
+        If m_confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.Lucent_5ESS Then
             If AddSwitchFeatures.CheckIfComplete() Then
                 bOK = True
             End If
@@ -242,7 +242,7 @@ Public Class ConfiguredSet5ESS : Inherits ConfiguredSetDevice
 
 #Region "Public Methods"
     Public Sub New(ByVal setGuid As Guid)
-        MyBase.New(setGuid, Switch.SwitchType.S5ESS, SetManagementDerived.ConfigurationType.NotAssigned)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.Lucent_5ESS, SetManagementDerived.ConfigurationType.ConfiguredSet)
     End Sub
 
     Public Sub New()
@@ -317,7 +317,7 @@ Public Class ConfiguredSetCUCM : Inherits ConfiguredSetDevice
 #Region "Public Methods"
     Public Sub New(ByVal setGuid As Guid)
 
-        MyBase.New(setGuid, Switch.SwitchType.CUCM, SetManagementDerived.ConfigurationType.NotAssigned)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager, SetManagementDerived.ConfigurationType.ConfiguredSet)
 
     End Sub
 
@@ -341,7 +341,7 @@ Public Class ConfiguredSetTadiran : Inherits ConfiguredSetDevice
 
 #Region "Public Methods"
     Public Sub New(ByVal setGuid As Guid)
-        MyBase.New(setGuid, Switch.SwitchType.Tadiran, SetManagementDerived.ConfigurationType.NotAsssigned)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.Tadiran, SetManagementDerived.ConfigurationType.ConfiguredSet)
     End Sub
 
 #End Region

@@ -131,11 +131,11 @@ Public Class clsAssetReservation
         objRow = objDt.NewRow()
 
         objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.WorkOrderGUID)) = m_WorkOrderGUID
-        objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.ItemGuid)) = m_ItemGUID
+        objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.AssetGUID)) = m_ItemGUID
         objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.AssetType)) = m_ItemType
         ' ReserveDate is stamped with the local time at insert. The value in the ReserveDate
         ' property is not what gets written.
-        objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.ReserveDate)) = System.DateTime.Now
+        objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.ReservedTime)) = System.DateTime.Now
         objRow.Item(objWorkOrderAssetReservation.Fn(Schema.WorkOrderAssetReservation.Fields.TempReservation)) = m_TempReservation
 
 

@@ -90,32 +90,32 @@ Partial Public Class ConfiguredSet
 #Region "IntercomGroupmember"
 
         'Number(NameID)
-        Dim oDCIntercomGroupmemberNumber As New DataColumn(IntercomGroupMember.Fields.NameID.ToString, GetType(Guid))
-        TransferPropertiesToColumn($"{IntercomGroupMember.TblName}", $"{IntercomGroupMember.Fields.NameID.ToString}", oDCIntercomGroupmemberNumber, False, False)
+        Dim oDCIntercomGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.NameID.ToString, GetType(Guid))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.NameID.ToString}", oDCIntercomGroupmemberNumber, False, False)
         With oDCIntercomGroupmemberNumber
             .Caption = $"{.Caption} *"
         End With
         oDT.Columns.Add(oDCIntercomGroupmemberNumber)
 
         'Name1
-        Dim oDCIntercomGroupmemberName1 As New DataColumn(IntercomGroupMember.Fields.Name1.ToString, GetType(String))
-        TransferPropertiesToColumn($"{IntercomGroupMember.TblName}", $"{IntercomGroupMember.Fields.Name1.ToString}", oDCIntercomGroupmemberName1, False, False)
+        Dim oDCIntercomGroupmemberName1 As New DataColumn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.Name1.ToString, GetType(String))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.Name1.ToString}", oDCIntercomGroupmemberName1, False, False)
         oDT.Columns.Add(oDCIntercomGroupmemberName1)
 
 #End Region
 #Region "CallPickUpGroupmember"
 
         'Number(NameID)
-        Dim oDCCallPickupGroupmemberNumber As New DataColumn(CallPickUpGroupMember.Fields.NameID.ToString, GetType(Guid))
-        TransferPropertiesToColumn($"{CallPickUpGroupMember.TblName}", $"{CallPickUpGroupMember.Fields.NameID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
+        Dim oDCCallPickupGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString, GetType(Guid))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
         With oDCCallPickupGroupmemberNumber
             .Caption = $"{.Caption} *"
         End With
         oDT.Columns.Add(oDCCallPickupGroupmemberNumber)
 
         'Name1
-        Dim oDCCallPickupGroupmemberName1 As New DataColumn(CallPickUpGroupMember.Fields.Name1.ToString, GetType(String))
-        TransferPropertiesToColumn($"{CallPickUpGroupMember.TblName}", $"{CallPickUpGroupMember.Fields.Name1.ToString}", oDCCallPickupGroupmemberName1, False, False)
+        Dim oDCCallPickupGroupmemberName1 As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.Name1.ToString, GetType(String))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.Name1.ToString}", oDCCallPickupGroupmemberName1, False, False)
         oDT.Columns.Add(oDCCallPickupGroupmemberName1)
 
 #End Region
@@ -230,11 +230,11 @@ Partial Public Class ConfiguredSet
                             oSRow = Buttons.GetNumberRow(iButtonNumber, eButtonType, iButtonChannel)
                         ElseIf tmpTblName = DirectoryLineProperties.TblName Then
                             oSRow = Buttons.GetNumberPropertiesRow(iButtonNumber, eButtonType, iButtonChannel)
-                        ElseIf tmpTblName = CallPickUpGroupMember.TblName Then
+                        ElseIf tmpTblName = Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName Then
                             ' Pickup, intercom and ACD rows are looked up without the channel, so
                             ' every channel of a button number and type shares one group row.
                             oSRow = CallPickupGroupMember.GetCpuRow(iButtonNumber, eButtonType)
-                        ElseIf tmpTblName = IntercomGroupMember.TblName Then
+                        ElseIf tmpTblName = Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName Then
                             oSRow = IntercomGroupMember.GetIntercomMemberRow(iButtonNumber, eButtonType)
                         ElseIf tmpTblName = SetButton.TblName Then
                             oSRow = GetSetButton(iButtonNumber, eButtonType, iButtonChannel)
@@ -351,8 +351,8 @@ Partial Public Class ConfiguredSet
 
 #Region "CPU"
 
-        Dim oDCCallPickupGroupmemberNumber As New DataColumn(CallPickUpGroupMember.Fields.NameID.ToString, GetType(Guid))
-        TransferPropertiesToColumn($"{CallPickUpGroupMember.TblName}", $"{CallPickUpGroupMember.Fields.NameID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
+        Dim oDCCallPickupGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString, GetType(Guid))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
         oDT.Columns.Add(oDCCallPickupGroupmemberNumber)
 
 #End Region
@@ -480,9 +480,9 @@ Partial Public Class ConfiguredSet
                     oSRow = Buttons.GetNumberRow(SetDevice.PrimaryKey, Nothing, 0)
                 ElseIf tmpTblName = DirectoryLineProperties.TblName Then
                     oSRow = Buttons.GetNumberPropertiesRow(SetDevice.PrimaryKey, Nothing, 0)
-                ElseIf tmpTblName = CallPickUpGroupMember.TblName Then
+                ElseIf tmpTblName = Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName Then
                     oSRow = CallPickupGroupMember.GetCpuRow(SetDevice.PrimaryKey, Nothing)
-                ElseIf tmpTblName = IntercomGroupMember.TblName Then
+                ElseIf tmpTblName = Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName Then
                     oSRow = IntercomGroupMember.GetIntercomMemberRow(SetDevice.PrimaryKey, Nothing)
                 End If
                 oRow(tmpCol.Ordinal) = GetRelatedValue(oSRow, tmpCol)

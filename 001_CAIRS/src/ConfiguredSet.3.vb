@@ -120,7 +120,7 @@ Partial Public Class ConfiguredSet
                     RaiseEvent CallPickupGroupChanged(sender, e)
                 Else
                     'Changing
-                    Dim existingGroup As Guid = GuidHelper.ObjectToGuid(cpuRow(Schema.CallPickUpGroupMember.Fields.PickupFromCallPickupGroupMain_FK.ToString))
+                    Dim existingGroup As Guid = GuidHelper.ObjectToGuid(cpuRow(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString))
                     ' Membership is replaced only when the group really differs, so picking the
                     ' same group raises no event.
                     If existingGroup <> DirectCast(e.ProposedValue, Guid) Then
@@ -276,7 +276,7 @@ Partial Public Class ConfiguredSet
                     RaiseEvent CallPickupGroupChanged(sender, e)
                 Else
                     'Changing
-                    If DirectCast(cpuRow(Schema.CallPickUpGroupMember.Fields.PickupFromCallPickupGroupMain_FK.ToString), Guid) <> DirectCast(e.ProposedValue, Guid) Then
+                    If DirectCast(cpuRow(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString), Guid) <> DirectCast(e.ProposedValue, Guid) Then
                         CallPickupGroupMember.Remove(deviceID, CType(0, SetTypeButton.ButtonType))
                         CallPickupGroupMember.Add(DirectCast(e.ProposedValue, Guid), deviceID, CType(0, SetTypeButton.ButtonType))
                         RaiseEvent CallPickupGroupChanged(sender, e)
@@ -330,7 +330,7 @@ Partial Public Class ConfiguredSet
 
     Protected Overridable Sub DirectoryLineColumnChanged(ByVal sender As Object,
                                                         ByVal e As DataColumnChangeEventArgs)
-        If e.Column.ColumnName = Schema.DirectoryLine.Fields.NumberPlan_FK.ToString Then
+        If e.Column.ColumnName = Schema.DirectoryLine.Fields.NumberPlanListingGUID.ToString Then
             ' Clearing the number plan raises nothing. A non-Guid, non-null value throws in CType.
             If e.ProposedValue Is DBNull.Value OrElse CType(e.ProposedValue, Guid) = Guid.Empty Then Exit Sub
             RaiseEvent NumberPlanChanged(sender, e)
@@ -423,7 +423,7 @@ Partial Public Class ConfiguredSet
 
     Public Overridable Function GetButtonPropertiesPaneViewableFields() As List(Of String)
         Dim stringList As New List(Of String)
-        stringList.Add(Schema.DirectoryLine.Fields.NumberPlan_FK.ToString)
+        stringList.Add(Schema.DirectoryLine.Fields.NumberPlanListingGUID.ToString)
         stringList.Add("Appearance_Type")
         stringList.Add(Schema.DirectoryLine.Fields.EmployeeName.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.AlternateName.ToString)
@@ -460,7 +460,7 @@ Partial Public Class ConfiguredSet
         stringList.Add(Schema.SetMain.Fields.SetSerial.ToString)
         stringList.Add(Schema.SetMain.Fields.DeviceName.ToString)
         stringList.Add(Schema.SetMain.Fields.SetID.ToString)
-        stringList.Add(Schema.DirectoryLine.Fields.NumberPlan_FK.ToString)
+        stringList.Add(Schema.DirectoryLine.Fields.NumberPlanListingGUID.ToString)
         stringList.Add(Schema.SetMain.Fields.EmployeeName.ToString)
         stringList.Add(Schema.SetMain.Fields.SetHostName.ToString)
         stringList.Add(Schema.SetMain.Fields.SetBox.ToString)

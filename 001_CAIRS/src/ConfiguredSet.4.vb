@@ -107,7 +107,7 @@ Partial Public Class ConfiguredSet
     ''' requires. Cisco sets are never renumbered.
     ''' </summary>
     Protected Overridable Sub PerformConversion()
-        If SwitchType = Switch.SwitchType.Cisco Then
+        If SwitchType = Switch.SwitchType.Unified_Communications_Manager Then
             Exit Sub
         End If
 
@@ -224,21 +224,21 @@ Partial Public Class ConfiguredSet
         ' The link runs both ways. A SwitchCOS or SwitchCOR change finds the drop-down row by
         ' ValueKEY and copies its COS or COR value into TMNCOS or TMNCOR. A TMNCOS or TMNCOR
         ' change finds the row by that value and copies its ValueKEY back into the switch column.
-        If e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.SwitchCOS.ToString() Then
-            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.SwitchCOS.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
+        If e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString() Then
+            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.TMNCOS.ToString
             CSCParentDisplayField = Schema.SwitchClassOfService.Fields.COS.ToString
-        ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.SwitchCOR.ToString() Then
-            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.SwitchCOR.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
+        ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString() Then
+            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.TMNCOR.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = Schema.SwitchClassOfRestriction.Fields.COR.ToString
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.TMNCOS.ToString Then
-            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.SwitchCOS.ToString())).Select(Schema.SwitchClassOfService.Fields.COS.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
-            parentColumnName = Schema.DirectoryLineProperties.Fields.SwitchCOS.ToString 'This is the column that must be updated to match the value of the primary key of the child
+            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())).Select(Schema.SwitchClassOfService.Fields.COS.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
+            parentColumnName = Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = "ValueKEY"
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.TMNCOR.ToString Then
-            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.SwitchCOR.ToString())).Select(Schema.SwitchClassOfRestriction.Fields.COR.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
-            parentColumnName = Schema.DirectoryLineProperties.Fields.SwitchCOR.ToString 'This is the column that must be updated to match the value of the primary key of the child
+            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString())).Select(Schema.SwitchClassOfRestriction.Fields.COR.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
+            parentColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = "ValueKEY"
         Else
             ChangingParent = False
@@ -337,7 +337,7 @@ Partial Public Class ConfiguredSet
             ' The new switch is copied into the hunt group row before SwitchChanged is raised, so
             ' listeners see both tables agreeing.
             If SetRecord.Tables.Contains("SwitchHuntGroup") AndAlso SetRecord.Tables("SwitchHuntGroup").Rows.Count > 0 Then
-                SetRecord.Tables("SwitchHuntGroup").Rows(0).Item(Schema.SwitchHuntGroup.Fields.DBSwitchGUID.ToString) = e.ProposedValue
+                SetRecord.Tables("SwitchHuntGroup").Rows(0).Item(Schema.SwitchHuntGroup.Fields.SwitchGUID.ToString) = e.ProposedValue
             End If
             RaiseEvent SwitchChanged(sender, e)
         ElseIf e.Column.ColumnName = SetMain.Fields.SUBSCRIBER.ToString Then
@@ -360,10 +360,10 @@ Partial Public Class ConfiguredSet
         Dim portColumn As UltraGridColumn = devicePropsGrid.Rows.Band.Columns(SetMain.Fields.PortKEY.ToString)
         portColumn.Header.Caption = My.Resources.Messages.SwitchPortName
 
-        Dim classOfServiceColumn As UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Schema.DirectoryLineProperties.Fields.SwitchCOS.ToString)
+        Dim classOfServiceColumn As UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
         classOfServiceColumn.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName
 
-        Dim classOfRestrictionColumn As UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Schema.DirectoryLineProperties.Fields.SwitchCOR.ToString)
+        Dim classOfRestrictionColumn As UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
         classOfRestrictionColumn.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionName
 
     End Sub
@@ -387,7 +387,7 @@ Partial Public Class ConfiguredSet
         ' Only these five hunt group columns are passed on as HuntGroupValueChanged. Every other
         ' column stops here.
         If e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.SwitchPilotNumber.ToString AndAlso e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.SwitchHuntGroupFastName.ToString _
-                AndAlso e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.MLHGName.ToString AndAlso e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.MLHGExtension.ToString _
+                AndAlso e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString AndAlso e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.MLHGExtension.ToString _
                 AndAlso e.Column.ColumnName <> Schema.SwitchHuntGroup.Fields.OfficeHuntGroupPilot.ToString Then
             Return
         End If
@@ -411,15 +411,15 @@ Partial Public Class ConfiguredSet
 
         If SetRecord.Tables("SwitchHuntGroupMember").Rows.Count > 0 Then
             Dim swg As DataRow = SetRecord.Tables("SwitchHuntGroupMember").Rows(0)
-            If swg.Item(Schema.SwitchHuntGroupMember.Fields.DL_GUID.ToString) Is DBNull.Value Then
+            If swg.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString) Is DBNull.Value Then
                 'This introduces line_id in the table 
                 If SetRecord.Tables("DirectoryLine").Rows.Count > 0 Then
-                    swg.Item(Schema.SwitchHuntGroupMember.Fields.DL_GUID.ToString) = Buttons.FieldValue(Me.SetDevice.PrimaryKey, SetTypeButton.ButtonType.DirectoryLine, 0, Schema.DirectoryLine.Fields.DL_GUID)
+                    swg.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString) = Buttons.FieldValue(Me.SetDevice.PrimaryKey, SetTypeButton.ButtonType.DirectoryLine, 0, Schema.DirectoryLine.Fields.GUID)
                 End If
             End If
         End If
 
-        If e.Column.ColumnName = Schema.SwitchHuntGroupMember.Fields.HG_GUID.ToString Then 'SwitchHuntGroup
+        If e.Column.ColumnName = Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString Then 'SwitchHuntGroup
             RaiseEvent DirectoryHuntGroupChanged(sender, e)
         End If
 
@@ -717,8 +717,8 @@ Partial Public Class ConfiguredSet
         Get
             Try
                 If Me.FieldValue(SetMain.Fields.SWITCH) Is Convert.DBNull OrElse CType(Me.FieldValue(SetMain.Fields.SWITCH), Guid) = System.Guid.Empty Then
-                    Return Switch.SwitchType.None
-                ElseIf m_switchType = Switch.SwitchType.None Then
+                    Return Switch.SwitchType.Unknown
+                ElseIf m_switchType = Switch.SwitchType.Unknown Then
                     Dim model As New ModelState("Switch.LIST.GetMySwitchType")
                     model.HashTable.Add("GUID", CType(Me.FieldValue(SetMain.Fields.SWITCH), Guid))
                     WinController.TransferControl(model)
@@ -729,7 +729,7 @@ Partial Public Class ConfiguredSet
                 End If
             Catch ex As Exception
                 DisplayMessage.ShowErrorForm(Nothing, ex, ExceptionMessageBoxSymbol.Error, "")
-                Return Switch.SwitchType.None
+                Return Switch.SwitchType.Unknown
             End Try
 
         End Get

@@ -191,7 +191,7 @@ Partial Public Class ConfiguredSet
             Dim featureName As Object
             ' ASM switches are sent the feature's SwitchFeatureText. Other switch types are sent
             ' its AddCommand column.
-            If ConfSet.SwitchType = Switch.SwitchType.ASM Then
+            If ConfSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.ASM Then
                 featureName = feature("SwitchFeatureText")
             Else
                 featureName = feature("AddCommand")

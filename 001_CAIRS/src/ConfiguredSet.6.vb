@@ -384,7 +384,7 @@ Partial Public Class ConfiguredSet
 
             ' Added after the SetButton row so its SetButtonID refers to an existing parent when
             ' the BtnToCpuGroup constraint checks it.
-            m_confSet.SetRecord.Tables(CallPickUpGroupMember.TblName).Rows.Add(New Object() {Guid.NewGuid, DBNull.Value, _setButtonGuid})
+            m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName).Rows.Add(New Object() {Guid.NewGuid, DBNull.Value, _setButtonGuid})
 
             Return True
 
@@ -410,7 +410,7 @@ Partial Public Class ConfiguredSet
                 _setButtonGuid = CType(setButtonDataRow.Item(SetButton.Fields.Guid.ToString), Guid)
             End If
 
-            m_confSet.SetRecord.Tables(CallPickUpGroupMember.TblName).Rows.Add(New Object() {Guid.NewGuid, callPickupGroupGuid, _setButtonGuid})
+            m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName).Rows.Add(New Object() {Guid.NewGuid, callPickupGroupGuid, _setButtonGuid})
 
             Return True
         End Function
@@ -421,11 +421,11 @@ Partial Public Class ConfiguredSet
         ''' which need every SetButtonID to match a SetButton guid.
         ''' </summary>
         Public Sub AddRelationships()
-            If m_confSet.SetRecord.Tables.Contains(SetButton.TblName) AndAlso m_confSet.SetRecord.Tables.Contains(CallPickUpGroupMember.TblName) Then
+            If m_confSet.SetRecord.Tables.Contains(SetButton.TblName) AndAlso m_confSet.SetRecord.Tables.Contains(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName) Then
                 If m_confSet.SetRecord.Relations.Contains(BtnToCpuGroup) Then
                     m_confSet.SetRecord.Relations.Remove(BtnToCpuGroup)
                 End If
-                m_confSet.SetRecord.Relations.Add(BtnToCpuGroup, m_confSet.SetRecord.Tables(SetButton.TblName).Columns(SetButton.Fields.Guid.ToString), m_confSet.SetRecord.Tables(CallPickUpGroupMember.TblName).Columns(CallPickUpGroupMember.Fields.SetButtonID.ToString))
+                m_confSet.SetRecord.Relations.Add(BtnToCpuGroup, m_confSet.SetRecord.Tables(SetButton.TblName).Columns(SetButton.Fields.Guid.ToString), m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName).Columns(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.SetButtonGUID.ToString))
             End If
         End Sub
 
@@ -433,7 +433,7 @@ Partial Public Class ConfiguredSet
             Dim fieldList As List(Of String)
 
             fieldList = New List(Of String)
-            fieldList.Add(Schema.CallPickUpGroupMember.Fields.Group.ToString())
+            fieldList.Add(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString())
             fieldList.Add(Schema.CallPickUpGroupMember.Fields.Dir.ToString())
             fieldList.Add(CustomFields.Features.ToString())
 
@@ -453,8 +453,8 @@ Partial Public Class ConfiguredSet
             If Not row Is Nothing Then
                 ' Column lookup by name ignores case, so "GUID" finds the SetButton Guid column.
                 Dim btnGuid As Guid = CType(row.Item("GUID"), Guid)
-                Dim cpug As DataTable = ConfSet.SetRecord.Tables(CallPickUpGroupMember.TblName)
-                Dim rs As DataRow() = cpug.Select(CallPickUpGroupMember.Fields.SetButtonID.ToString + "='" + btnGuid.ToString() + "'")
+                Dim cpug As DataTable = ConfSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName)
+                Dim rs As DataRow() = cpug.Select(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.SetButtonGUID.ToString + "='" + btnGuid.ToString() + "'")
                 If rs.Length > 0 Then
                     Return rs(0)
                 End If
@@ -467,7 +467,7 @@ Partial Public Class ConfiguredSet
         ''' deleted, until changes are accepted.
         ''' </summary>
         Public Function HasCpuGroup() As Boolean
-            If m_confSet.SetRecord.Tables(CallPickUpGroupMember.TblName).Rows.Count > 0 Then
+            If m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName).Rows.Count > 0 Then
                 Return True
             End If
             Return False
@@ -505,7 +505,7 @@ Partial Public Class ConfiguredSet
             Dim row As DataRow
             If m_confSet.Buttons.IsNumberButton(btnNumber, btnType, 0) = True Then
                 row = Me.GetCpuRow(btnNumber, btnType)
-                m_CPUDelete = CType(row(CallPickUpGroupMember.Fields.Group.ToString), Guid)
+                m_CPUDelete = CType(row(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString), Guid)
                 row.Delete()
             Else
                 row = m_confSet.GetSetButton(btnNumber, btnType, 0)
@@ -592,9 +592,9 @@ Partial Public Class ConfiguredSet
         ''' </summary>
         Default Public ReadOnly Property FieldValue(ByVal fieldName As View.SetDevice.Fields) As Object
             Get
-                If m_confSet.SetRecord.Tables.Contains(View.SetDevice.TblName) Then
-                    If m_confSet.SetRecord.Tables(View.SetDevice.TblName).Rows.Count > 0 Then
-                        Return m_confSet.SetRecord.Tables(View.SetDevice.TblName).Rows(0).Item(fieldName.ToString)
+                If m_confSet.SetRecord.Tables.Contains(View.SetDevice.ViewNameShared) Then
+                    If m_confSet.SetRecord.Tables(View.SetDevice.ViewNameShared).Rows.Count > 0 Then
+                        Return m_confSet.SetRecord.Tables(View.SetDevice.ViewNameShared).Rows(0).Item(fieldName.ToString)
                     Else
                         Return DBNull.Value
                     End If
@@ -700,15 +700,15 @@ Partial Public Class ConfiguredSet
             m_confSet.SetRecord.Tables(SetButton.TblName).Rows.Add(New Object() {setButtonGuid, m_confSet.FieldValue(SetMain.Fields.Guid), ba.ButtonNumber, ba.ButtonType})
             m_confSet.ButtonPropertyDataSource.Rows.Add(New Object() {ConfiguredSetButtonType.Intercom, ba.ButtonNumber, ba.ButtonType})
             ' create or modify intercom group record.
-            m_confSet.SetRecord.Tables(IntercomGroupMember.TblName).Rows.Add(New Object() {Guid.NewGuid, DBNull.Value, setButtonGuid})
+            m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName).Rows.Add(New Object() {Guid.NewGuid, DBNull.Value, setButtonGuid})
         End Sub
 
         Public Sub AddRelationships()
-            If m_confSet.SetRecord.Tables.Contains(SetButton.TblName) AndAlso m_confSet.SetRecord.Tables.Contains(IntercomGroupMember.TblName) Then
+            If m_confSet.SetRecord.Tables.Contains(SetButton.TblName) AndAlso m_confSet.SetRecord.Tables.Contains(Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName) Then
                 ' Added only when absent, whereas the call pickup relation is dropped and re-added
                 ' on every call.
                 If Not m_confSet.SetRecord.Relations.Contains(BtnToIntercomGroup) Then
-                    m_confSet.SetRecord.Relations.Add(BtnToIntercomGroup, m_confSet.SetRecord.Tables(SetButton.TblName).Columns(SetButton.Fields.Guid.ToString), m_confSet.SetRecord.Tables(IntercomGroupMember.TblName).Columns(IntercomGroupMember.Fields.SetButtonID.ToString))
+                    m_confSet.SetRecord.Relations.Add(BtnToIntercomGroup, m_confSet.SetRecord.Tables(SetButton.TblName).Columns(SetButton.Fields.Guid.ToString), m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName).Columns(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.SetButtonID.ToString))
                 End If
             End If
         End Sub

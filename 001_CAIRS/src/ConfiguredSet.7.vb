@@ -270,7 +270,7 @@ Partial Public Class ConfiguredSet
             ' Values go in by column position: member guid, owning group guid, Order 0, then an
             ' empty string in the fourth column. The group guid comes from row 0 of the group
             ' table, so that row must exist.
-            m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows.Add(New Object() {guidLocal, Me(Schema.SpeedDialGroup.Fields.SpeedDialGroupGuid), 0, String.Empty})
+            m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows.Add(New Object() {guidLocal, Me(Schema.SpeedDialGroup.Fields.GUID), 0, String.Empty})
 
             Return guidLocal
         End Function
@@ -289,7 +289,7 @@ Partial Public Class ConfiguredSet
                     ' on the members. A member row then needs a group guid that exists in the
                     ' group table.
                     m_confSet.SetRecord.Relations.Add(GroupToMember, _
-                        m_confSet.SetRecord.Tables(Schema.SpeedDialGroup.TblName).Columns(Schema.SpeedDialGroup.Fields.SpeedDialGroupGuid.ToString), _
+                        m_confSet.SetRecord.Tables(Schema.SpeedDialGroup.TblName).Columns(Schema.SpeedDialGroup.Fields.GUID.ToString), _
                         m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Columns(Schema.SpeedDialGroupMember.Fields.SpeedDialGroupGuid.ToString))
                 End If
             End If
@@ -320,7 +320,7 @@ Partial Public Class ConfiguredSet
             ' member at position 0.
             For intRow As Integer = m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows.Count - 1 To 0 Step -1
                 If m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow).RowState = DataRowState.Deleted Then Continue For
-                If position = CInt(m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow)(Schema.SpeedDialGroupMember.Fields.Order.ToString)) Then
+                If position = CInt(m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow)(Schema.SpeedDialGroupMember.Fields.Position.ToString)) Then
                     Return m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow)
                 End If
             Next
@@ -335,7 +335,7 @@ Partial Public Class ConfiguredSet
             Dim intPosition As Integer = 0
             For Each dr As DataRow In m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows
                 If dr.RowState = DataRowState.Deleted Then Continue For
-                Dim intPos As Integer = CInt(dr(Schema.SpeedDialGroupMember.Fields.Order.ToString))
+                Dim intPos As Integer = CInt(dr(Schema.SpeedDialGroupMember.Fields.Position.ToString))
                 If intPos > intPosition Then intPosition = intPos
             Next
             Return intPosition
@@ -345,7 +345,7 @@ Partial Public Class ConfiguredSet
             For intRow As Integer = m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows.Count - 1 To 0 Step -1
                 If m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow).RowState = DataRowState.Deleted Then Continue For
                 ' The member guid column is cast straight to Guid, so a DBNull there throws.
-                If memGuid = CType(m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow)(Schema.SpeedDialGroupMember.Fields.SpeedDialGroupMemberGuid.ToString), Guid) Then
+                If memGuid = CType(m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow)(Schema.SpeedDialGroupMember.Fields.GUID.ToString), Guid) Then
                     Return m_confSet.SetRecord.Tables(Schema.SpeedDialGroupMember.TblName).Rows(intRow)
                 End If
             Next

@@ -165,11 +165,11 @@ Partial Public Class ConfiguredSet
         Dim state As New ModelState("SetManagement.SELECT.GetConfigurationType")
         ' The query is keyed only on the SetMain GUID. If it returns no rows, the result is
         ' Undefined, and only the first row is examined.
-        state.HashTable(SetMainFields.GUID.ToString) = setMainGuid
+        state.HashTable(Unique.CAIRS.Common.Schema.SetMain.Fields.GUID.ToString) = setMainGuid
         WinController.TransferControl(state)
         Dim setData As DataSet = CType(state.HashTable("DataSet"), DataSet)
         If setData.Tables(0).Rows.Count = 0 Then
-            Return ConfigurationType.Undefined
+            Return ConfigurationType.ConfiguredSet
         Else
             Dim sm As New SetManagement
             ' The flags are tested in a fixed order: subloader, hunt group, hunt group member.
@@ -177,13 +177,13 @@ Partial Public Class ConfiguredSet
             ' converted to Boolean implicitly, so a DBNull flag throws InvalidCastException
             ' rather than counting as False.
             If setData.Tables(0).Rows(0).Item(sm.Fn(SetManagement.Fields.IsSubloaderScript, False)) Then
-                Return ConfigurationType.Subloader
+                Return ConfigurationType.ConfiguredSet
             ElseIf setData.Tables(0).Rows(0).Item(sm.Fn(SetManagement.Fields.IsHuntGroupScript, False)) Then
-                Return ConfigurationType.HuntGroup
+                Return ConfigurationType.MultiLineHuntPrimary
             ElseIf setData.Tables(0).Rows(0).Item(sm.Fn(SetManagement.Fields.IsHuntGroupMemberScript, False)) Then
-                Return ConfigurationType.HuntGroupMember
+                Return ConfigurationType.MultiLineHuntMember
             Else
-                Return ConfigurationType.Undefined
+                Return ConfigurationType.ConfiguredSet
             End If
         End If
     End Function
@@ -198,7 +198,7 @@ Partial Public Class ConfiguredSet
         ' non-NortelMulti sets. For example, group-0 buttons 3, 5 and 0 give 0, while buttons
         ' 2 and 4 give 1.
         Dim retval As Integer = 1
-        If SwitchType = EnumSwitchTypes.NortelMulti Then
+        If SwitchType = Unique.DTO.Table.Switch.SwitchType.CS1000_M1 Then
             'get the lowest numbered primary line
             retval = SetMainHelper.Values.PrimaryNumberButtonNumber
         Else
@@ -209,9 +209,9 @@ Partial Public Class ConfiguredSet
                 ' CByte throws OverflowException for a group value outside 0 to 255 and
                 ' InvalidCastException for DBNull.
                 If CByte(row(SetButton.Fields.SetButtonGroup.ToString)) = 0 Then
-                    Dim retvalAsInt As Integer = CInt(row(SetButton.Fields.ButtonNumber.ToString))
+                    Dim retvalAsInt As Integer = CInt(row(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number.ToString))
                     If retvalAsInt < retval Then
-                        retval = CInt(row(SetButton.Fields.ButtonNumber.ToString))
+                        retval = CInt(row(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number.ToString))
                     End If
                 End If
             Next
@@ -297,8 +297,8 @@ Partial Public Class ConfiguredSet
             AddHandler m_setRecord.Tables("IntercomGroupMember").RowDeleted, AddressOf IntercomMemberDeleted
             AddHandler m_setRecord.Tables("IntercomGroupMember").RowChanged, AddressOf IntercomMemberRowChanged
         End If
-        If m_setRecord.Tables.Contains(CallPickUpGroupMember.TblName) Then
-            AddHandler m_setRecord.Tables(CallPickUpGroupMember.TblName).ColumnChanged, AddressOf CallPickupMemberRowChanged
+        If m_setRecord.Tables.Contains(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName) Then
+            AddHandler m_setRecord.Tables(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName).ColumnChanged, AddressOf CallPickupMemberRowChanged
         End If
     End Sub
 

@@ -33,7 +33,7 @@ Public Class ConfiguredSetAvaya
 
         flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
 
-        flds.Add(CallPickUpGroupMemberSchema.Fn(CallPickUpGroupMember.Fields.Pickup_Group_Guid))
+        flds.Add(CallPickUpGroupMemberSchema.Fn(CallPickUpGroupMember.Fields.CallPickUpGroupGUID))
         flds.Add(DirectoryLineSchema.Fn(DirectoryLineProperties.Fields.Location_ID))
         flds.Add(FEATURES)
 
@@ -44,7 +44,7 @@ Public Class ConfiguredSetAvaya
     ''' Fixes the switch type to Avaya and the configuration to ECF.
     ''' </summary>
     Public Sub New(ByVal setGuid As Guid)
-        MyBase.New(setGuid, Switch.SwitchType.Avaya, SetManagementDerived.ConfigurationType.ECF)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.Avaya, SetManagementDerived.ConfigurationType.ConfiguredSet)
     End Sub
 
     Public Sub New()
@@ -63,7 +63,7 @@ Public Class ConfiguredSetAvaya
             Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
             cosNameCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_Avaya
 
-            Dim colhdrName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Name))
+            Dim colhdrName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.COSNameGUID))
             ' The caption is the resource text plus " Name", giving e.g. "<class of service
             ' caption> Name".
             colhdrName.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_Avaya & " Name"

@@ -15,7 +15,7 @@ Public Class ConfiguredSetCS1000
         ' Standard set identification and ACD login ID are shown only for single line, multiline
         ' and multiline hunt sets. The directory number below is added for every category.
         Select Case SetTypeCategory
-            Case SetType.CategoryType.SingleLine, SetType.CategoryType.Multiline, SetType.CategoryType.MultilineHunt
+            Case Unique.CAIRS.Common.Schema.SetType.CategoryType.SingleLine, Unique.CAIRS.Common.Schema.SetType.CategoryType.Multiline, Unique.CAIRS.Common.Schema.SetType.CategoryType.MultilineHunt
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Standard_Set_Identification))
                 flds.Add(AutomaticCallDistributionMemberSchema.Fn(AutomaticCallDistributionMember.Fields.AcdLoginID))
         End Select
@@ -29,23 +29,23 @@ Public Class ConfiguredSetCS1000
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
         flds.Add(FEATURES)
-        flds.Add(CallPickUpGroupMemberSchema.Fn(CallPickUpGroupMember.Fields.Pickup_Group_Guid))
+        flds.Add(CallPickUpGroupMemberSchema.Fn(CallPickUpGroupMember.Fields.CallPickUpGroupGUID))
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Intercom_Group_Guid))
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Intercom_Number))
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Location_Extension))
-        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Name))
+        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.COSNameGUID))
         flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Days_Active))
-        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_Name))
+        flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.CORNameGUID))
         ' The empty case is deliberate. Single line and multiline sets leave out
         ' Class_Of_Service_Guid, and every other category gets it.
         Select Case SetTypeCategory
-            Case SetType.CategoryType.SingleLine, SetType.CategoryType.Multiline
+            Case Unique.CAIRS.Common.Schema.SetType.CategoryType.SingleLine, Unique.CAIRS.Common.Schema.SetType.CategoryType.Multiline
             Case Else
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
         End Select
         ' This applies to every category except single line, multiline included, so multiline
         ' shows the three extra class of service Guids but not Class_Of_Service_Guid.
-        If SetTypeCategory <> SetType.CategoryType.SingleLine Then
+        If SetTypeCategory <> Unique.CAIRS.Common.Schema.SetType.CategoryType.SingleLine Then
             flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_1_Guid))
             flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_2_Guid))
             flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_3_Guid))
@@ -59,7 +59,7 @@ Public Class ConfiguredSetCS1000
     ''' Fixes the switch type to CS1000 and the configuration to ECF.
     ''' </summary>
     Public Sub New(ByVal setGuid As Guid)
-        MyBase.New(setGuid, Switch.SwitchType.CS1000, SetManagementDerived.ConfigurationType.ECF)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.CS1000_M1, SetManagementDerived.ConfigurationType.ConfiguredSet)
     End Sub
 
     Public Sub New()
@@ -75,13 +75,13 @@ Public Class ConfiguredSetCS1000
             Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfServiceGUID))
             cosNameCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName
 
-            Dim colhdrName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Service_Name))
+            Dim colhdrName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.COSNameGUID))
             colhdrName.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName & " Name"
 
             Dim cosGuidCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.ClassOfRestrictionGUID))
             cosGuidCol.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionGUID_CS1000
 
-            Dim locIDColHdr As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Class_Of_Restriction_Name))
+            Dim locIDColHdr As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.CORNameGUID))
             locIDColHdr.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionGUID_CS1000 & " Name"
         End If
     End Sub
@@ -107,7 +107,7 @@ Public Class ConfiguredSetCS1000
     Public Overrides Function GetButtonGuidForFeatures(btnNumber As Integer, btnType As SetTypeButton.ButtonType, btnChannel As Integer) As Guid
         Dim btnMode As ConfiguredSetButton.ConfiguredSetButtonType = GetButtonValue(ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current)
         If btnMode = ConfiguredSetButton.ConfiguredSetButtonType.CS1000 Then
-            Return GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.Directory_Line_Properties_Guid, btnNumber, btnType, btnChannel, DataRowVersion.Current)
+            Return GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)
         Else
             Return MyBase.GetButtonGuidForFeatures(btnNumber, btnType, btnChannel)
         End If
@@ -142,7 +142,7 @@ Public Class ConfiguredSetCS1000
     ''' Directory_Line_Guid equal to it for every new button.
     ''' </summary>
     Protected Overrides Sub AddDirectoryLinePropertiesGuid(newBtn As System.Data.DataRow)
-        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Directory_Line_Properties_Guid)) = Guid.NewGuid
-        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Directory_Line_Guid)) = newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Directory_Line_Properties_Guid))
+        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID)) = Guid.NewGuid
+        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID)) = newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID))
     End Sub
 End Class

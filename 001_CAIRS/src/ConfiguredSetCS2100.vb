@@ -14,7 +14,7 @@ Public Class ConfiguredSetCS2100
         Dim flds As List(Of String) = MyBase.GetDevicePropertiesPaneViewableFields
         ' Categories other than ISDN and DSS1 get only the base fields.
         Select Case MyBase.SetTypeCategory
-            Case SetType.CategoryType.ISDN
+            Case Unique.CAIRS.Common.Schema.SetType.CategoryType.ISDN
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Primary_Directory_Number))
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Directory_Name))
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Destination_Code))
@@ -25,7 +25,7 @@ Public Class ConfiguredSetCS2100
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Night_Service_Extension))
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Subgroup))
 
-            Case SetType.CategoryType.DSS1
+            Case Unique.CAIRS.Common.Schema.SetType.CategoryType.DSS1
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Access_Code))
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Destination_Code))
         End Select
@@ -35,7 +35,7 @@ Public Class ConfiguredSetCS2100
     ''' <summary>
     ''' The configuration type defaults to ECF when not given.
     ''' </summary>
-    Public Sub New(ByVal setGuid As Guid, Optional ByVal confType As SetManagementDerived.ConfigurationType = SetManagementDerived.ConfigurationType.ECF)
+    Public Sub New(ByVal setGuid As Guid, Optional ByVal confType As SetManagementDerived.ConfigurationType = SetManagementDerived.ConfigurationType.ConfiguredSet)
         MyBase.New(setGuid, confType)
     End Sub
 

@@ -59,13 +59,13 @@ Partial Public Class ConfiguredSetDevice
                     'wopr renames:
                     If tbl = CallPickUpGroup.TblName Then
                         tbl = CallPickUpGroupMember.TblName
-                        If fld = CallPickUpGroup.Fields.CALL_PICK_UP_GROUP_key.ToString Then
-                            fld = CallPickUpGroupMember.Fields.CPUG_DISPLAY.ToString
+                        If fld = CallPickUpGroup.Fields.GUID.ToString Then
+                            fld = CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString
                         End If
                     ElseIf tbl = "IntercomGroup" Then
                         tbl = "IntercomGroupMember"
-                        If fld = Schema.IntercomGroup.Fields.INTERCOM_GROUP_key.ToString Then
-                            fld = Schema.IntercomGroupMember.Fields.IGM_DISPLAY.ToString
+                        If fld = Schema.IntercomGroup.Fields.GUID.ToString Then
+                            fld = Schema.IntercomGroupMember.Fields.IntercomGroupGUID.ToString
                         End If
                     End If
                     ' Button number display is mapped to the raw button number. The table
@@ -73,7 +73,7 @@ Partial Public Class ConfiguredSetDevice
                     ' in the final branch.
                     If fld = ConfSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.BUTTON_NUMBER_DISPLAY) Then
                         tbl = "SetButton"
-                        fld = ConfSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.BUTTON_NUMBER)
+                        fld = ConfSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.Button_Number)
                     End If
 
                     If tbl = "SetMain" Then
@@ -201,7 +201,7 @@ Partial Public Class ConfiguredSetDevice
     Protected Sub LoadInstallButtonNumberScript(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType, Optional ByVal doAsync As Boolean = True)
         If InstallNumberInSwitch(btnNumber) Then
             ScriptParameters.AddScriptToCollection(GetInstallDeleteScriptTableName(btnNumber, btnType, False), SwitchScriptTableAssoc.DataRowState.ADDED,
-                                    GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Set_Switch_Assoc_CHILD_key, DataRowVersion.Current), SetTypeForScripts, btnNumber, btnType,
+                                    GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), SetTypeForScripts, btnNumber, btnType,
                                     GetInstallDeleteScriptTableName(btnNumber, btnType, False), ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.BUTTON_NAME), Nothing, doAsync, Nothing)
         End If
     End Sub
@@ -211,7 +211,7 @@ Partial Public Class ConfiguredSetDevice
     ''' </summary>
     Protected Sub LoadInstallFeatureButtonScript(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType)
         ScriptParameters.AddScriptToCollection("SetButtonFeatures", SwitchScriptTableAssoc.DataRowState.MODIFIED,
-                                    GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Set_Switch_Assoc_CHILD_key, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, "SpecializedSwitchFields", Schema.SpecializedSwitchFields.Fields.FEATURE_NUMBERS.ToString(), Nothing, True, Nothing)
+                                    GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, "SpecializedSwitchFields", Schema.SpecializedSwitchFields.Fields.FEATURE_NUMBERS.ToString(), Nothing, True, Nothing)
     End Sub
 
     ''' <summary>
@@ -220,15 +220,15 @@ Partial Public Class ConfiguredSetDevice
     ''' </summary>
     Protected Sub LoadInstallIntercomButtonScript(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType)
         Dim mem As New Schema.IntercomGroupMember
-        SetScriptFieldToValue("IntercomGroup", Schema.IntercomGroup.Fields.INTERCOM_GROUP_key.ToString,
-            GetButtonValueTranslated(Schema.View.ConfiguredSetButton.Fields.IGM_DISPLAY, btnNumber, btnType, 0, DataRowVersion.Current), btnNumber, btnType, False,
+        SetScriptFieldToValue("IntercomGroup", Schema.IntercomGroup.Fields.GUID.ToString,
+            GetButtonValueTranslated(Schema.View.ConfiguredSetButton.Fields.IntercomGroupGUID, btnNumber, btnType, 0, DataRowVersion.Current), btnNumber, btnType, False,
                 False, False, SwitchScriptTableAssoc.DataRowState.ADDED, mem.TableName, True)
     End Sub
 
     Protected Sub LoadInstallCpuButtonScript(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType)
         Dim mem As New Schema.CallPickUpGroupMember
-        SetScriptFieldToValue(Schema.CallPickUpGroup.TblName, Schema.CallPickUpGroup.Fields.CALL_PICK_UP_GROUP_key.ToString,
-            GetButtonValueTranslated(Schema.View.ConfiguredSetButton.Fields.CPUG_DISPLAY, btnNumber, btnType, 0, DataRowVersion.Current), btnNumber, btnType, False,
+        SetScriptFieldToValue(Schema.CallPickUpGroup.TblName, Schema.CallPickUpGroup.Fields.GUID.ToString,
+            GetButtonValueTranslated(Schema.View.ConfiguredSetButton.Fields.CallPickUpGroupGUID, btnNumber, btnType, 0, DataRowVersion.Current), btnNumber, btnType, False,
                 False, False, SwitchScriptTableAssoc.DataRowState.ADDED, mem.TableName, True)
     End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class ConfiguredSetDevice
     ''' </summary>
     Protected Overridable Sub LoadDeleteButtonScript(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType)
         ScriptParameters.AddScriptToCollection(GetInstallDeleteScriptTableName(btnNumber, btnType, True), SwitchScriptTableAssoc.DataRowState.DELETED,
-                                    GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Set_Switch_Assoc_CHILD_key, DataRowVersion.Current), SetTypeForScripts, btnNumber, btnType,
+                                    GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), SetTypeForScripts, btnNumber, btnType,
                                     GetInstallDeleteScriptTableName(btnNumber, btnType, True), ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.BUTTON_NAME), Nothing, False, Nothing)
     End Sub
 
@@ -261,8 +261,8 @@ Partial Public Class ConfiguredSetDevice
         ' has a non-empty Set_Number_Assoc. OrElse keeps _setTemplate from being read when no
         ' template change is under way.
         Dim convertFeatures As Boolean = Not _changingSetTypeAsResultOfSetTemplateChange OrElse GuidHelper.IsGuidValueEmpty(_setTemplate(SetTemplateSchema.Fn(Schema.SetTemplate.Fields.Set_Number_Assoc)))
-        LoadInstallButtonNumberScript(PrimaryKey, SetTypeButton.ButtonType.MAIN, False)
-        If convertFeatures Then Me.ConvertFeatures(PrimaryKey, SetTypeButton.ButtonType.MAIN)
+        LoadInstallButtonNumberScript(PrimaryKey, SetTypeButton.ButtonType.Standard, False)
+        If convertFeatures Then Me.ConvertFeatures(PrimaryKey, SetTypeButton.ButtonType.Standard)
 
         _blockNewScriptsUntilInstallComplete = False
 
@@ -270,9 +270,9 @@ Partial Public Class ConfiguredSetDevice
         ' access to current values.
         For Each r As DataRow In Buttons.Rows
             If r.RowState = DataRowState.Deleted Then Continue For
-            Dim buttonNumber As Integer = CInt(r(ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.BUTTON_NUMBER)))
-            Dim btnType As SetTypeButton.ButtonType = CType(r(ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.BUTTON_TYPE)), SetTypeButton.ButtonType)
-            Dim btnTypeConfiguredSet As View.ConfiguredSetButton.ConfiguredSetButtonType = CType(r(ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.CONFIGURED_SET_BUTTON_TYPE)), View.ConfiguredSetButton.ConfiguredSetButtonType)
+            Dim buttonNumber As Integer = CInt(r(ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.Button_Number)))
+            Dim btnType As SetTypeButton.ButtonType = CType(r(ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.Button_Type)), SetTypeButton.ButtonType)
+            Dim btnTypeConfiguredSet As View.ConfiguredSetButton.ConfiguredSetButtonType = CType(r(ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.ConfSetButtonType)), View.ConfiguredSetButton.ConfiguredSetButtonType)
             ' The primary number with type 0 was already loaded above and would otherwise be
             ' installed twice.
             If buttonNumber = PrimaryKey AndAlso btnType = 0 Then Continue For
@@ -322,7 +322,7 @@ Partial Public Class ConfiguredSetDevice
         ' raised.
         If appear IsNot Nothing Then
             If GuidHelper.IsGuidValueEmpty(value) Then
-                SetButtonValue(View.ConfiguredSetButton.Fields.Call_Pick_Up_Group_Number_Assoc, DBNull.Value, btnNumber, btnType, 0)
+                SetButtonValue(View.ConfiguredSetButton.Fields.CallPickUpGroupMemberGUID, DBNull.Value, btnNumber, btnType, 0)
                 deleteScript = True
                 If appear.Appearance = ButtonAppearance.AppearanceType.CpuGroup Then
                     appear.Appearance = ButtonAppearance.AppearanceType.Empty
@@ -331,15 +331,15 @@ Partial Public Class ConfiguredSetDevice
             Else
                 ' A delete is also queued when the original display was set and the proposed one
                 ' is empty.
-                If Not GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.CPUG_DISPLAY, btnNumber, btnType, 0, DataRowVersion.Original)) AndAlso _
-                    GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.CPUG_DISPLAY, btnNumber, btnType, 0, DataRowVersion.Proposed)) Then
+                If Not GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.CallPickUpGroupGUID, btnNumber, btnType, 0, DataRowVersion.Original)) AndAlso _
+                    GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.CallPickUpGroupGUID, btnNumber, btnType, 0, DataRowVersion.Proposed)) Then
                     deleteScript = True
                 End If
                 addScript = True
                 ' A new association Guid is created only when none exists, so an existing
                 ' association is kept.
-                If GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.Call_Pick_Up_Group_Number_Assoc, btnNumber, btnType, 0, DataRowVersion.Current)) Then
-                    SetButtonValue(View.ConfiguredSetButton.Fields.Call_Pick_Up_Group_Number_Assoc, Guid.NewGuid(), btnNumber, btnType, 0)
+                If GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.CallPickUpGroupMemberGUID, btnNumber, btnType, 0, DataRowVersion.Current)) Then
+                    SetButtonValue(View.ConfiguredSetButton.Fields.CallPickUpGroupMemberGUID, Guid.NewGuid(), btnNumber, btnType, 0)
                 End If
                 If appear.Appearance = ButtonAppearance.AppearanceType.Empty Then
                     appear.Appearance = ButtonAppearance.AppearanceType.CpuGroup
@@ -353,7 +353,7 @@ Partial Public Class ConfiguredSetDevice
             Dim mem As New Schema.CallPickUpGroupMember
             If deleteScript Then
                 ScriptParameters.AddScriptToCollection(mem.TableName, SwitchScriptTableAssoc.DataRowState.DELETED,
-                    Me.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Set_Switch_Assoc_CHILD_key, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, mem.TableName, mem.Fn(Schema.CallPickUpGroupMember.Fields.CPUG_DISPLAY), Nothing, True, Nothing)
+                    Me.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, mem.TableName, mem.Fn(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID), Nothing, True, Nothing)
             End If
             If addScript Then
                 LoadInstallCpuButtonScript(btnNumber, btnType)
@@ -372,24 +372,24 @@ Partial Public Class ConfiguredSetDevice
         Dim appear As ButtonAppearance = GetButtonAppearance(btnNumber, btnType)
         If appear IsNot Nothing Then
             If GuidHelper.IsGuidValueEmpty(value) Then
-                SetButtonValue(View.ConfiguredSetButton.Fields.Intercom_Group_Group_Number_Assoc, DBNull.Value, btnNumber, btnType, 0)
+                SetButtonValue(View.ConfiguredSetButton.Fields.IntercomGroupMemberGUID, DBNull.Value, btnNumber, btnType, 0)
                 deleteScript = True
                 If appear.Appearance = ButtonAppearance.AppearanceType.IntercomGroup Then
                     appear.Appearance = ButtonAppearance.AppearanceType.Empty
                     appear.ButtonDisplay = String.Empty
                 End If
             Else
-                If Not GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.IGM_DISPLAY, btnNumber, btnType, 0, DataRowVersion.Original)) Then
+                If Not GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.IntercomGroupGUID, btnNumber, btnType, 0, DataRowVersion.Original)) Then
                     deleteScript = True
                 End If
                 addScript = True
-                If GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.Intercom_Group_Group_Number_Assoc, btnNumber, btnType, 0, DataRowVersion.Current)) Then
-                    SetButtonValue(View.ConfiguredSetButton.Fields.Intercom_Group_Group_Number_Assoc, Guid.NewGuid(), btnNumber, btnType, 0)
+                If GuidHelper.IsGuidValueEmpty(GetButtonValue(View.ConfiguredSetButton.Fields.IntercomGroupMemberGUID, btnNumber, btnType, 0, DataRowVersion.Current)) Then
+                    SetButtonValue(View.ConfiguredSetButton.Fields.IntercomGroupMemberGUID, Guid.NewGuid(), btnNumber, btnType, 0)
                 End If
                 If appear.Appearance = ButtonAppearance.AppearanceType.Empty Then
                     appear.Appearance = ButtonAppearance.AppearanceType.IntercomGroup
                 End If
-                appear.ButtonDisplay = GetButtonValueTranslated(View.ConfiguredSetButton.Fields.IGM_DISPLAY, btnNumber, btnType, 0, DataRowVersion.Current)
+                appear.ButtonDisplay = GetButtonValueTranslated(View.ConfiguredSetButton.Fields.IntercomGroupGUID, btnNumber, btnType, 0, DataRowVersion.Current)
             End If
         End If
 
@@ -398,7 +398,7 @@ Partial Public Class ConfiguredSetDevice
             Dim mem As New Schema.IntercomGroupMember
             If deleteScript Then
                 ScriptParameters.AddScriptToCollection(mem.TableName, SwitchScriptTableAssoc.DataRowState.DELETED,
-                    Me.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Set_Switch_Assoc_CHILD_key, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, mem.TableName, mem.Fn(Schema.IntercomGroupMember.Fields.IGM_DISPLAY), Nothing, True, Nothing)
+                    Me.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, mem.TableName, mem.Fn(Schema.IntercomGroupMember.Fields.IntercomGroupGUID), Nothing, True, Nothing)
             End If
             If addScript Then
                 LoadInstallIntercomButtonScript(btnNumber, btnType)
@@ -411,9 +411,9 @@ Partial Public Class ConfiguredSetDevice
         ' A non-empty value always gets a fresh Guid, replacing any existing association. No
         ' switch script is queued for ACD groups.
         If GuidHelper.IsGuidValueEmpty(value) Then
-            SetButtonValue(View.ConfiguredSetButton.Fields.ACD_Group_Number_Assoc, DBNull.Value, btnNumber, btnType, 0)
+            SetButtonValue(View.ConfiguredSetButton.Fields.AutomaticCallDistributionMemberGUID, DBNull.Value, btnNumber, btnType, 0)
         Else
-            SetButtonValue(View.ConfiguredSetButton.Fields.ACD_Group_Number_Assoc, Guid.NewGuid(), btnNumber, btnType, 0)
+            SetButtonValue(View.ConfiguredSetButton.Fields.AutomaticCallDistributionMemberGUID, Guid.NewGuid(), btnNumber, btnType, 0)
         End If
     End Sub
 

@@ -198,8 +198,8 @@ Partial Public Class ConfiguredSetDevice
     End Property
 
     Private Sub UndoNewButton(ByVal btn As DataRow)
-        Dim buttonNumber As Integer = CInt(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber)))
-        Dim buttonType As SetTypeButton.ButtonType = CType(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType)
+        Dim buttonNumber As Integer = CInt(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number)))
+        Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType)
         ' Features are rejected before the button. Rejecting an added row detaches it, so its GUID
         ' could no longer be read for the feature lookup.
         Dim features() As DataRow = GetFeaturesForButton(GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.GUID, buttonNumber, buttonType, 0, DataRowVersion.Current))
@@ -215,9 +215,9 @@ Partial Public Class ConfiguredSetDevice
             ' 0. When no such button exists, First throws and the error is rethrown as
             ' ApplicationException.
             Dim primaryGuid As Guid = Buttons.Select().Where(Function(b) b.RowState <> DataRowState.Deleted AndAlso
-                                                                 CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber))) = PrimaryKey AndAlso
-                                                                 CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType) = SetTypeButton.ButtonType.Standard AndAlso
-                                                                 CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonChannel))) = 0) _
+                                                                 CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number))) = PrimaryKey AndAlso
+                                                                 CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType) = Unique.DTO.Table.SetTypeButton.ButtonType.Standard AndAlso
+                                                                 CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Channel))) = 0) _
                                                       .Select(Function(b) CType(b("GUID"), Guid)).First()
             Return primaryGuid
         Catch ex As Exception
@@ -233,12 +233,12 @@ Partial Public Class ConfiguredSetDevice
     Private Sub DeleteAllButtonsExceptPrimary(Optional ByVal ignoreScripts As ActionProcessing = ActionProcessing.All, Optional ByVal deletingEntireSet As Boolean = False)
         Dim primaryButtonGuid As Guid = GetPrimaryButtonGUID()
         Dim btns = Buttons.Select().Where(Function(b) b.RowState <> DataRowState.Deleted AndAlso Not CType(b("GUID"), Guid).Equals(primaryButtonGuid)) _
-                                   .OrderByDescending(Function(b) CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType)) _
-                                   .ThenByDescending(Function(b) CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber)))) _
+                                   .OrderByDescending(Function(b) CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType)) _
+                                   .ThenByDescending(Function(b) CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number)))) _
                                    .Select(Function(b) New With {
-                                       .ButtonNumber = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber))),
-                                       .ButtonType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType),
-                                       .ButtonChannel = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonChannel))),
+                                       .ButtonNumber = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number))),
+                                       .ButtonType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType),
+                                       .ButtonChannel = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Channel))),
                                        .ConfBtnType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)), ConfiguredSetButton.ConfiguredSetButtonType)})
         ' The list is walked from its last entry back to its first. Each ElementAtOrDefault call
         ' re-runs the query above against the current rows.
@@ -276,12 +276,12 @@ Partial Public Class ConfiguredSetDevice
         If Not _isNew Then
             Dim btns = Buttons.Select().Where(Function(b) b.RowState <> DataRowState.Deleted AndAlso
                                                   Not GuidHelper.IsGuidValueEmpty(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID)))) _
-                                       .OrderByDescending(Function(b) CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType)) _
-                                       .ThenByDescending(Function(b) CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber)))) _
+                                       .OrderByDescending(Function(b) CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType)) _
+                                       .ThenByDescending(Function(b) CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number)))) _
                                        .Select(Function(b) New With {
-                                           .ButtonNumber = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber))),
-                                           .ButtonType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)), SetTypeButton.ButtonType),
-                                           .ButtonChannel = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonChannel))),
+                                           .ButtonNumber = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number))),
+                                           .ButtonType = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType),
+                                           .ButtonChannel = CInt(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Channel))),
                                            .DirectoryLineGuid = CType(b(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID)), Guid)})
             ' If any button's directory line is not at its last appearance, the whole delete is
             ' refused before anything is removed.
@@ -296,7 +296,7 @@ Partial Public Class ConfiguredSetDevice
             ' removed.
             If UseWopr AndAlso ignoreScripts <> ActionProcessing.IgnoreScripts Then
                 DeleteAllButtonsExceptPrimary(ActionProcessing.IgnoreRecord, True)
-                DeleteButton(PrimaryKey, SetTypeButton.ButtonType.Standard, 0, ActionProcessing.IgnoreRecord, True, True)
+                DeleteButton(PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, ActionProcessing.IgnoreRecord, True, True)
                 If raiseScriptEvent AndAlso ScriptParameters.HasScripts Then
                     Dim args As New DeleteScriptsLoadedEventArgs()
                     RaiseEvent DeleteScriptsLoaded(Me, args)
@@ -309,11 +309,11 @@ Partial Public Class ConfiguredSetDevice
             If ignoreScripts <> ActionProcessing.IgnoreRecord Then
                 ' The primary billed name is read before the primary button is deleted, because it
                 ' cannot be read from a deleted row.
-                DeviceModelState.HashTable("PrimaryBilledName") = GetButtonValueTranslated(ConfiguredSetButton.Fields.BilledName, PrimaryKey, SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
+                DeviceModelState.HashTable("PrimaryBilledName") = GetButtonValueTranslated(ConfiguredSetButton.Fields.BilledName, PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
                 ' The other buttons go first, because GetPrimaryButtonGUID needs the primary row
                 ' to still be live.
                 DeleteAllButtonsExceptPrimary(ActionProcessing.IgnoreScripts, True)
-                DeleteButton(PrimaryKey, SetTypeButton.ButtonType.Standard, 0, ActionProcessing.IgnoreScripts, True, True)
+                DeleteButton(PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, ActionProcessing.IgnoreScripts, True, True)
                 DeviceModelState.ActionKey = "ConfiguredSetDevice.DELETE"
                 DeviceModelState.SecurityActionKey = "SetManagement.DELETE"
                 WinController.TransferControl(DeviceModelState)
@@ -373,7 +373,7 @@ Partial Public Class ConfiguredSetDevice
 
         ' UseWopr is False only while the empty-Guid cleanup above runs.
         UseWopr = savedUseWopr
-        DeviceModelState.HashTable("PrimaryBilledName") = GetButtonValueTranslated(ConfiguredSetButton.Fields.BilledName, PrimaryKey, SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
+        DeviceModelState.HashTable("PrimaryBilledName") = GetButtonValueTranslated(ConfiguredSetButton.Fields.BilledName, PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
         If UseWopr Then
             SaveScripts()
         End If

@@ -54,15 +54,15 @@ Partial Public Class ConfiguredSetDevice
             If SetGuid = Guid.Empty Then
                 SetGuid = NewSetGuid
                 SetDeviceValue(View.ConfiguredSetDevice.Fields.GUID, SetGuid, False)
-                SelectedAppearance = New ButtonAppearance(ButtonAppearance.AppearanceType.Number, 0, 0, Guid.Empty, Guid.Empty, SetTypeButton.ButtonType.Number, 0)
+                SelectedAppearance = New ButtonAppearance(ButtonAppearance.AppearanceType.Number, 0, 0, Guid.Empty, Guid.Empty, SetTypeButton.ButtonType.Standard, 0)
             End If
             ' With no set type, SetTypeLoaded is still raised, except for speed dials.
-            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetType, DataRowVersion.Current)) Then
+            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current)) Then
                 LoadSetType(True)
-            ElseIf ConfigurationType <> SetManagementDerived.ConfigurationType.SpeedDial Then
+            ElseIf ConfigurationType <> SetManagementDerived.ConfigurationType.SpeedDialGroup Then
                 RaiseEvent SetTypeLoaded(Me, EventArgs.Empty)
             End If
-            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTemplate, DataRowVersion.Current)) Then LoadSetTemplate(True)
+            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTemplateGUID, DataRowVersion.Current)) Then LoadSetTemplate(True)
             CreateSpecializedSwitchFieldTable()
             _numberAppManager = New NumberAppearanceManager(Me)
             RefreshTempFeaturesOnSet()
@@ -95,7 +95,7 @@ Partial Public Class ConfiguredSetDevice
         ' Only SetMain fields are written, only once a set type is loaded, and never the
         ' custom-script fields. The value goes to the primary Number button.
         If SetType IsNot Nothing AndAlso Not _customScriptFields.Contains(colName) AndAlso _confSetDevice.ViewFields(colName).TableName = "SetMain" Then
-            SetScriptFieldToValue("SetMain", colName, GetDeviceValueTranslated(colName, DataRowVersion.Current), PrimaryKey, SetTypeButton.ButtonType.Number, True, False, False, SwitchScriptTableAssoc.DataRowState.Modified, "", True)
+            SetScriptFieldToValue("SetMain", colName, GetDeviceValueTranslated(colName, DataRowVersion.Current), PrimaryKey, SetTypeButton.ButtonType.Standard, True, False, False, SwitchScriptTableAssoc.DataRowState.Modified, "", True)
         End If
     End Sub
 
@@ -112,7 +112,7 @@ Partial Public Class ConfiguredSetDevice
             ' A null or empty switch resets the type at once. Otherwise the switch type is looked
             ' up asynchronously, and _switchTypeChanging marks that lookup as in flight.
             If newValue Is DBNull.Value OrElse DirectCast(newValue, Guid) = Guid.Empty Then
-                SwitchType = Unique.DTO.Table.Switch.SwitchType.None
+                SwitchType = Unique.DTO.Table.Switch.SwitchType.Unknown
             Else
                 _switchTypeChanging = True
                 Dim switchModel As New ModelState("Switch.LIST.GetMySwitchType")
@@ -121,24 +121,24 @@ Partial Public Class ConfiguredSetDevice
                 WinController.TransferControlAsync(switchModel, AddressOf SwitchTypeLoaded)
                 UpdateAsyncProcessesRunning(1)
             End If
-        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetType, False) Then
+        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetTypeGUID, False) Then
             ' A set type change caused by a template change keeps the template. A set type chosen
             ' directly clears any template first, and clearing it fires this handler again for the
             ' SetTemplate column.
             If Not _changingSetTypeAsResultOfSetTemplateChange Then
-                If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTemplate, DataRowVersion.Current)) Then
-                    SetDeviceValue(_confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetTemplate, False), Guid.Empty)
+                If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTemplateGUID, DataRowVersion.Current)) Then
+                    SetDeviceValue(_confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetTemplateGUID, False), Guid.Empty)
                 End If
             End If
             LoadSetType(False)
-        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.FeatureKeyMap, False) Then
+        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, False) Then
             LoadFeatureKeyMap(False)
-        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetTemplate, False) Then
+        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetTemplateGUID, False) Then
             LoadSetTemplate(False)
-        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SetPort, False) Then
+        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.PortGUID, False) Then
             InternalPortChanged()
             RaiseEvent PortChanged(sender, EventArgs.Empty)
-        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.PrimaryNumberButton, False) Then
+        ElseIf colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.Primary_Number_Button, False) Then
             ' A change driven by the set type is let through once and the flag is reset. Any other
             ' change is refused once a set type is chosen, and the Return skips the script and
             ' primary-button updates below.
@@ -157,8 +157,8 @@ Partial Public Class ConfiguredSetDevice
         ' numbers are rechecked and the port is reloaded.
         If colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SiteGUID, False) OrElse colName = _confSetDevice.Fn(View.ConfiguredSetDevice.Fields.SwitchGUID, False) Then
             CheckAllNumbersForSiteAndSwitch()
-            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetPort, DataRowVersion.Current)) Then
-                LoadPortFromDatabase(GetDeviceValueTranslated(View.ConfiguredSetDevice.Fields.SetPort, DataRowVersion.Current))
+            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current)) Then
+                LoadPortFromDatabase(GetDeviceValueTranslated(View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current))
             End If
         End If
 
@@ -169,7 +169,7 @@ Partial Public Class ConfiguredSetDevice
         ' which is Number type at PrimaryKey, channel 0. GUID is left out because the device GUID
         ' is the set GUID, not the button's.
         If Buttons IsNot Nothing AndAlso colName <> "GUID" AndAlso Buttons.Columns.Contains(colName) Then
-            Dim primaryButton As DataRow = GetButton(PrimaryKey, SetTypeButton.ButtonType.Number, 0)
+            Dim primaryButton As DataRow = GetButton(PrimaryKey, SetTypeButton.ButtonType.Standard, 0)
             If primaryButton IsNot Nothing Then
                 ' When the button cell is null, only a non-null value is copied.
                 If primaryButton(colName) Is DBNull.Value Then
@@ -275,7 +275,7 @@ Partial Public Class ConfiguredSetDevice
     <EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
     Public Property ButtonModelState As ModelState
     Public Function HasButtonsLoaded() As Boolean
-        Return IsDataTableWithRows(Buttons)
+        Return Unique.Utilities.ADOMod.IsDataTableWithRows(Buttons)
     End Function
     ''' <summary>
     ''' The default channel here is 1, while the other button lookups default to 0.
@@ -288,9 +288,9 @@ Partial Public Class ConfiguredSetDevice
 
         ' Stored fields are read as strings and compared with the numeric arguments.
         Dim savedRows = From btn In Buttons.Select()
-                        Where btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.ButtonNumber)) = btnNumber _
-                            AndAlso btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.ButtonType)) = btnType _
-                            AndAlso btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.ButtonChannel)) = btnChannel
+                        Where btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Number)) = btnNumber _
+                            AndAlso btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Type)) = btnType _
+                            AndAlso btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Channel)) = btnChannel
                         Select btn
 
         ' When several rows match, the first one wins. No buttons or no match gives Nothing.
@@ -403,7 +403,7 @@ Partial Public Class ConfiguredSetDevice
             Me.Buttons = SetRecord.Tables(_confSetButton.ViewName)
 
             ' After load, a button row cannot change its type.
-            Me.Buttons.Columns(Me.ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.ButtonType, False)).ReadOnly = True
+            Me.Buttons.Columns(Me.ConfSetButtonSchema.Fn(View.ConfiguredSetButton.Fields.Button_Type, False)).ReadOnly = True
 
             If Me.StandardGroups.Count > 0 Then LoadVirtualAppearances()
 
@@ -430,29 +430,29 @@ Partial Public Class ConfiguredSetDevice
             ' below find it.
             If _BaseSet Then
                 Me.Buttons.Rows(0)( _
-                                _confSetButton.Fn(View.ConfiguredSetButton.Fields.ButtonNumber, False)) = Me.PrimaryKey
+                                _confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Number, False)) = Me.PrimaryKey
             End If
 
             If _isNew OrElse _BaseSet Then
 
                 ' A new or base set gets fresh button and application GUIDs. ApplicationsGUID must
                 ' be set before Applications copies it.
-                SetButtonValue(View.ConfiguredSetButton.Fields.ButtonGUID, Guid.NewGuid(), Me.PrimaryKey, SetTypeButton.ButtonType.Number)
-                SetButtonValue(View.ConfiguredSetButton.Fields.ApplicationsGUID, Guid.NewGuid(), Me.PrimaryKey, SetTypeButton.ButtonType.Number)
-                SetButtonValue(View.ConfiguredSetButton.Fields.Applications, GetButtonValue(View.ConfiguredSetButton.Fields.ApplicationsGUID, Me.PrimaryKey, SetTypeButton.ButtonType.Number), Me.PrimaryKey, SetTypeButton.ButtonType.Number)
-                SetButtonValue(View.ConfiguredSetButton.Fields.ButtonText, GetButtonValue(View.ConfiguredSetButton.Fields.DefaultApplications, Me.PrimaryKey, SetTypeButton.ButtonType.Number), Me.PrimaryKey, SetTypeButton.ButtonType.Number)
+                SetButtonValue(View.ConfiguredSetButton.Fields.GUID, Guid.NewGuid(), Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
+                SetButtonValue(View.ConfiguredSetButton.Fields.ApplicationsGUID, Guid.NewGuid(), Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
+                SetButtonValue(View.ConfiguredSetButton.Fields.Applications, GetButtonValue(View.ConfiguredSetButton.Fields.ApplicationsGUID, Me.PrimaryKey, SetTypeButton.ButtonType.Standard), Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
+                SetButtonValue(View.ConfiguredSetButton.Fields.ButtonText, GetButtonValue(View.ConfiguredSetButton.Fields.DefaultApplications, Me.PrimaryKey, SetTypeButton.ButtonType.Standard), Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
                 ' The stored setting string is converted to the publish option enum.
                 Dim defaultPublishOption As _
                     DirectoryLine.Publish_Options = Unique.Framework.SystemSetting.LoadStandard.GetString("Default_Publish_Option")
-                SetButtonValue(View.ConfiguredSetButton.Fields.PublishOptions, defaultPublishOption, Me.PrimaryKey, SetTypeButton.ButtonType.Number)
+                SetButtonValue(View.ConfiguredSetButton.Fields.PublishOptions, defaultPublishOption, Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
 
 
             Else
 
                 ' An existing set pushes its switch button and port into the specialized switch
                 ' fields.
-                SetSpecialSwitchField(Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.Button, GetButtonValueTranslated(View.ConfiguredSetButton.Fields.SwitchButton, Me.PrimaryKey, SetTypeButton.ButtonType.Number))
-                SetSpecialSwitchField(Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.Port, GetDeviceValueTranslated(View.ConfiguredSetDevice.Fields.SetPort, DataRowVersion.Current))
+                SetSpecialSwitchField(Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.Button, GetButtonValueTranslated(View.ConfiguredSetButton.Fields.SwitchButton, Me.PrimaryKey, SetTypeButton.ButtonType.Standard))
+                SetSpecialSwitchField(Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.CurrentPort, GetDeviceValueTranslated(View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current))
 
             End If
             ' A set template result that arrived before the buttons waits here. It is cleared
@@ -478,8 +478,8 @@ Partial Public Class ConfiguredSetDevice
             buttonModel = New ModelState("ConfiguredSetButton.SELECT")
             buttonModel.HashTable.Add("GUID", Me.SetGuid)
             buttonModel.HashTable.Add("Ambiguous_GUID", switchGuid)
-            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetType, DataRowVersion.Current)) Then
-                buttonModel.HashTable.Add("SetTypeGuid", GetDeviceValue(View.ConfiguredSetDevice.Fields.SetType, DataRowVersion.Current))
+            If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current)) Then
+                buttonModel.HashTable.Add("SetTypeGuid", GetDeviceValue(View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current))
             End If
             ' A set loaded from the base set view is checked synchronously. With no button rows it
             ' is treated as a base set, and buttons are begun as an insert.

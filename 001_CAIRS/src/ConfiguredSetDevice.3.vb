@@ -21,17 +21,17 @@ Partial Public Class ConfiguredSetDevice
         ' mirroring or sync logic below.
         If e.Row.RowState = DataRowState.Detached Then Exit Sub
         Dim excludedFields As New List(Of String)(New String() _
-             {ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonSubType), _
-              ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonChannel), _
-              ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber), _
-              ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType)})
+             {ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfSetButtonType), _
+              ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Channel), _
+              ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number), _
+              ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)})
         ' These four columns identify the button and are read below to locate it. A change to
         ' one of them is never treated as a field edit.
         If excludedFields.Contains(e.Column.ColumnName) Then Exit Sub
 
-        Dim btnNumber As Integer = e.Row.Item(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonNumber))
-        Dim btnType As SetTypeButton.ButtonType = e.Row.Item(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonType))
-        Dim btnChannel As Integer = e.Row.Item(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonChannel))
+        Dim btnNumber As Integer = e.Row.Item(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Number))
+        Dim btnType As SetTypeButton.ButtonType = e.Row.Item(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Type))
+        Dim btnChannel As Integer = e.Row.Item(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Channel))
         Dim value = e.ProposedValue
         Dim colName = e.Column.ColumnName
         ' While SyncDirectoryLineProperties copies a value onto the other buttons, every
@@ -45,13 +45,13 @@ Partial Public Class ConfiguredSetDevice
         Dim btn = GetButton(btnNumber, btnType, btnChannel)
         btn.SetColumnError(colName, String.Empty)
 
-        If colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Number) Then
+        If colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID) Then
             InternalNumberChanged(btnNumber, btnType, btnChannel)
-        ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.CPUGroup) Then
+        ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.CallPickUpGroupGUID) Then
             InternalCallPickupGroupChanged(btnNumber, btnType, value)
-        ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.IntercomGroup) Then
+        ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.IntercomGroupGUID) Then
             InternalIntercomGroupChanged(btnNumber, btnType, value)
-        ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.AcdGroup) Then
+        ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.AcdGroupGUID) Then
             InternalAcdGroupChanged(btnNumber, btnType, value)
         ElseIf colName = ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PickupNumber) Then
             Dim scriptsSet = ScriptParameters.ScriptsAndParams
@@ -138,13 +138,13 @@ Partial Public Class ConfiguredSetDevice
         Else
             For Each drConfigSetBtn As DataRow In Buttons.Rows
                 If drConfigSetBtn.RowState = DataRowState.Deleted Then Continue For
-                If CByte(drConfigSetBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType))) <> 0 Then
+                If CByte(drConfigSetBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type))) <> 0 Then
                     'Number must be lowest overall, only a number on this device can be returned as a lowest number policy
                     Continue For
                 Else
-                    Dim btnNumber = CInt(drConfigSetBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber)))
+                    Dim btnNumber = CInt(drConfigSetBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number)))
                     If btnNumber < lowestNumber Then
-                        lowestNumber = drConfigSetBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber))
+                        lowestNumber = drConfigSetBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number))
                     End If
                 End If
             Next
@@ -163,9 +163,9 @@ Partial Public Class ConfiguredSetDevice
             If Not GetNumberButtonPropertiesPaneViewableFields.Contains(colName) Then
                 For Each dr As DataRow In Buttons.Rows
                     If dr.RowState = DataRowState.Deleted Then Continue For
-                    If CInt(dr(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonSubType))) <> 0 Then Continue For
-                    Dim drNumber = CInt(dr(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber)))
-                    Dim drBtnType = CType(CByte(dr(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType))), SetTypeButton.ButtonType)
+                    If CInt(dr(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfSetButtonType))) <> 0 Then Continue For
+                    Dim drNumber = CInt(dr(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number)))
+                    Dim drBtnType = CType(CByte(dr(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type))), SetTypeButton.ButtonType)
                     If btnNumber = drNumber AndAlso btnType = drBtnType Then
                         Continue For
                     End If
@@ -181,15 +181,15 @@ Partial Public Class ConfiguredSetDevice
     End Sub
 
     Private Sub AddDefaultButtonFields(ByVal btnNumber As Integer, btnType As SetTypeButton.ButtonType, newBtn As DataRow)
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGuid)) = Guid.NewGuid
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGUID)) = Guid.NewGuid
         ' A new button starts as its own group, because its associated group guid equals its
         ' own guid.
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.AssociatedSetGroupButtonGuid)) = newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGuid))
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonChannel)) = 0
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonNumber)) = btnNumber
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonType)) = btnType
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetGuid)) = SetGuid
-        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonDisplay)) = "Single"
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.AssociatedSetGroupButtonGuid)) = newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGUID))
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Channel)) = 0
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Number)) = btnNumber
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Type)) = btnType
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetGUID)) = SetGuid
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Appearance_Type)) = "Single"
     End Sub
 
     ''' <summary>
@@ -210,11 +210,11 @@ Partial Public Class ConfiguredSetDevice
         ' numbers point at one record.
         If Buttons.Rows.Count = 0 Then
             Dim dirProperitesGuid = Guid.NewGuid
-            newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SetDirectoryLinePropertyGuid)) = dirProperitesGuid
+            newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirLinePropsGUID)) = dirProperitesGuid
             newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SetGroupPrimaryDirectoryLinePropertyGuid)) = dirProperitesGuid
         Else
-            newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SetDirectoryLinePropertyGuid)) = GetButtonValue(ConfiguredSetButton.Fields.SetDirectoryLinePropertyGuid, PrimaryKey, 0, 0, DataRowVersion.Current)
-            newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SetGroupPrimaryDirectoryLinePropertyGuid)) = GetButtonValue(ConfiguredSetButton.Fields.SetDirectoryLinePropertyGuid, PrimaryKey, 0, 0, DataRowVersion.Current)
+            newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirLinePropsGUID)) = GetButtonValue(ConfiguredSetButton.Fields.DirLinePropsGUID, PrimaryKey, 0, 0, DataRowVersion.Current)
+            newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SetGroupPrimaryDirectoryLinePropertyGuid)) = GetButtonValue(ConfiguredSetButton.Fields.DirLinePropsGUID, PrimaryKey, 0, 0, DataRowVersion.Current)
         End If
     End Sub
 
@@ -222,7 +222,7 @@ Partial Public Class ConfiguredSetDevice
         Dim newRow As DataRow
         Dim existingNumberInSet As Boolean
         If _BaseSet Then 'Checking the set number in devices using set type (for ascii import)
-            Dim btnRows = Buttons.Select(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonNumber) & " = " & btnNumber.ToString & " AND " & _confSetButton.Fn(ConfiguredSetButton.Fields.ButtonType) & " = '" & CByte(btnType).ToString & "'")
+            Dim btnRows = Buttons.Select(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Number) & " = " & btnNumber.ToString & " AND " & _confSetButton.Fn(ConfiguredSetButton.Fields.Button_Type) & " = '" & CByte(btnType).ToString & "'")
             ' When the row already exists, nothing is added and the function returns Nothing.
             ' The install script, the appearance and ButtonAdded still run for that position.
             If btnRows.Count > 0 Then 'A number at the same button exists so leave for an import row counter
@@ -231,7 +231,7 @@ Partial Public Class ConfiguredSetDevice
         End If
         If Not existingNumberInSet Then
             newRow = Buttons.NewRow
-            newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonSubType)) = ConfiguredSetButton.ConfiguredSetButtonType.Number
+            newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)) = ConfiguredSetButton.ConfiguredSetButtonType.Number
             AddDefaultButtonFields(btnNumber, btnType, newRow)
             newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.FeaturesGuid)) = Guid.NewGuid
             AddDirectoryLinePropertiesGuid(newRow)
@@ -266,9 +266,9 @@ Partial Public Class ConfiguredSetDevice
     Public Overridable Sub AddCpuButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType)
         Dim newRow As DataRow
         newRow = Buttons.NewRow
-        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonSubType)) = ConfiguredSetButton.ConfiguredSetButtonType.CPU_Group
+        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)) = ConfiguredSetButton.ConfiguredSetButtonType.CPU
         AddDefaultButtonFields(btnNumber, btnType, newRow)
-        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.SetCpuGroupGuid)) = Guid.NewGuid
+        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.CallPickUpGroupGUID)) = Guid.NewGuid
         Buttons.Rows.Add(newRow)
         GetButtonAppearance(btnNumber, btnType).Appearance = ButtonAppearance.AppearanceType.CpuGroup
         RaiseEvent ButtonAdded(Me, New ButtonChangedEventArgs(btnNumber, btnType, 0))
@@ -277,9 +277,9 @@ Partial Public Class ConfiguredSetDevice
     Public Overridable Sub AddIntercomButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType)
         Dim newRow As DataRow
         newRow = Buttons.NewRow
-        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonSubType)) = ConfiguredSetButton.ConfiguredSetButtonType.Intercom_Group
+        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)) = ConfiguredSetButton.ConfiguredSetButtonType.Intercom
         AddDefaultButtonFields(btnNumber, btnType, newRow)
-        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.SetIntercomGroupGuid)) = Guid.NewGuid
+        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.IntercomGroupGUID)) = Guid.NewGuid
         Buttons.Rows.Add(newRow)
         GetButtonAppearance(btnNumber, btnType).Appearance = ButtonAppearance.AppearanceType.IntercomGroup
         RaiseEvent ButtonAdded(Me, New ButtonChangedEventArgs(btnNumber, btnType, 0))
@@ -288,7 +288,7 @@ Partial Public Class ConfiguredSetDevice
     Public Overridable Function AddFeatureButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType) As DataRow
         Dim newRow As DataRow
         newRow = Buttons.NewRow
-        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ButtonSubType)) = ConfiguredSetButton.ConfiguredSetButtonType.Feature
+        newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)) = ConfiguredSetButton.ConfiguredSetButtonType.Feature
         AddDefaultButtonFields(btnNumber, btnType, newRow)
 
         Buttons.Rows.Add(newRow)
@@ -302,12 +302,12 @@ Partial Public Class ConfiguredSetDevice
             ' Removing a feature button queues switch work only when scripts are in use and
             ' not explicitly ignored.
             If Not ignoreScripts = ActionProcessing.IgnoreScripts Then
-                ScriptParameters.AddScriptToCollection("SetButtonFeatures", SwitchScriptTableAssoc.DataRowState.Deleted, GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetGuid, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, "SpecializedSwitchFields", Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.TypeGuid.ToString, Nothing, False, Nothing)
+                ScriptParameters.AddScriptToCollection("SetButtonFeatures", SwitchScriptTableAssoc.DataRowState.Deleted, GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), SetTypeForPort, btnNumber, btnType, "SpecializedSwitchFields", Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.TypeGuid.ToString, Nothing, False, Nothing)
                 Dim existingFeatureCodeGuids = GetExistingFeatureCodeGuidsForButton(btnNumber, btnType, 0)
                 ' The form is never shown. It only supplies the grid of features, which is
                 ' filtered down to the codes this button already has.
                 Dim selectFrm As New FrmGenSelectFeature( _
-                    Me.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetGuid, DataRowVersion.Current), _
+                    Me.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), _
                     UseWopr, _
                     SwitchFeatureCode.FeatureCategory.TDC, _
                     SwitchType, _
@@ -380,13 +380,13 @@ Partial Public Class ConfiguredSetDevice
     Protected Overridable Sub DeleteCpuButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType, btnChannel As Integer)
         ' Clearing the group goes through ColumnChanged while the row is still attached, so
         ' InternalCallPickupGroupChanged receives DBNull.
-        SetButtonValue(ConfiguredSetButton.Fields.CPUGroup, DBNull.Value, btnNumber, btnType, 0)
+        SetButtonValue(ConfiguredSetButton.Fields.CallPickUpGroupGUID, DBNull.Value, btnNumber, btnType, 0)
     End Sub
 
     Protected Overridable Sub DeleteIntercomButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType, btnChannel As Integer)
         ' Clearing the group raises InternalIntercomGroupChanged with DBNull through
         ' ColumnChanged.
-        SetButtonValue(ConfiguredSetButton.Fields.IntercomGroup, DBNull.Value, btnNumber, btnType, 0)
+        SetButtonValue(ConfiguredSetButton.Fields.IntercomGroupGUID, DBNull.Value, btnNumber, btnType, 0)
     End Sub
 
     ''' <summary>
@@ -426,7 +426,7 @@ Partial Public Class ConfiguredSetDevice
                 ' scripts or BeforeButtonDeleted run for it.
                 UndoNewButton(buttonRow)
             Else
-                Select Case CType(GetButtonValue(ConfiguredSetButton.Fields.ButtonSubType, btnNumber, btnType, btnChannel, DataRowVersion.Current), ConfiguredSetButton.ConfiguredSetButtonType)
+                Select Case CType(GetButtonValue(ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current), ConfiguredSetButton.ConfiguredSetButtonType)
                     Case ConfiguredSetButton.ConfiguredSetButtonType.Number
                         If Not DeleteNumberButton(btnNumber, btnType, btnChannel, deletingEntireSet) Then
                             ' A number that still appears elsewhere is kept. False tells the
@@ -437,9 +437,9 @@ Partial Public Class ConfiguredSetDevice
                         'This is feature cleanup
                         DeleteFeatureButton(btnNumber, btnType, btnChannel, ignoreScripts)
 
-                    Case ConfiguredSetButton.ConfiguredSetButtonType.CPU_Group
+                    Case ConfiguredSetButton.ConfiguredSetButtonType.CPU
                         DeleteCpuButton(btnNumber, btnType, btnChannel)
-                    Case ConfiguredSetButton.ConfiguredSetButtonType.Intercom_Group
+                    Case ConfiguredSetButton.ConfiguredSetButtonType.Intercom
                         DeleteIntercomButton(btnNumber, btnType, btnChannel)
                 End Select
                 ' IgnoreRecord suppresses only the event, the row deletion and the appearance
@@ -449,7 +449,7 @@ Partial Public Class ConfiguredSetDevice
                     RaiseEvent BeforeButtonDeleted(Me, New ButtonChangedEventArgs(btnNumber, btnType, btnChannel))
                 End If
                 If Not ignoreScripts = ActionProcessing.IgnoreRecord Then
-                    Dim btnFeatures = GetFeaturesForButton(GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.SetButtonGuid, btnNumber, btnType, btnChannel, DataRowVersion.Current))
+                    Dim btnFeatures = GetFeaturesForButton(GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.SetButtonGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current))
                     ' The button's feature rows are deleted together with the button, keyed by
                     ' its SetButtonGuid.
                     For Each dr As DataRow In btnFeatures

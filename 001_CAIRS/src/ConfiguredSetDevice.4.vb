@@ -10,6 +10,8 @@ Imports Unique.CAIRS.Core.Business
 Imports Unique.CAIRS.Core.Business.Models
 Imports Unique.CAIRS.Common.Schema
 Imports SchemaView = Unique.CAIRS.Common.Schema.View
+Imports Schema = Unique.CAIRS.Common.Schema
+Imports Unique.Utilities
 Imports ClsDataDefinition = Unique.Utilities.Schema.ClsDataDefinition
 Imports Unique.Utilities.Schema
 Imports DataTable = System.Data.DataTable
@@ -129,9 +131,9 @@ Partial Public Class ConfiguredSetDevice
                     ' Reading a deleted row's current values throws
                     ' DeletedRowInaccessibleException, so those rows are skipped.
                     If row.RowState = DataRowState.Deleted Then Continue For
-                    Dim buttonNumber As Integer = CInt(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.ButtonNumber, False)))
+                    Dim buttonNumber As Integer = CInt(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Number, False)))
                     Dim btnType As ButtonType = CType(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.ButtonTypeGuid, False)), ButtonType)
-                    Dim buttonChannel As Integer = CInt(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.ButtonChannel, False)))
+                    Dim buttonChannel As Integer = CInt(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Channel, False)))
                     row.Item(FEATURES) = GetFeatureDisplayString(buttonNumber, btnType, buttonChannel)
                 Next
             Finally

@@ -146,9 +146,9 @@ Partial Public Class ConfiguredSetDevice
     Friend Sub RefreshTempFeaturesOnSet()
         ' With no SetMainGUID no request is made, and the current pending features stay as they
         ' are.
-        If Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(GetDeviceValue(SetDev.Fields.SetMainGUID, DataRowVersion.Current)) Then
+        If Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(GetDeviceValue(SetDev.Fields.GUID, DataRowVersion.Current)) Then
             Dim ms As New Unique.Utilities.ModelState("SetMain.LIST.ListTempFeaturesAddsForSet")
-            ms.HashTable.Item("SetMainGUID") = GetDeviceValue(SetDev.Fields.SetMainGUID, DataRowVersion.Current)
+            ms.HashTable.Item("SetMainGUID") = GetDeviceValue(SetDev.Fields.GUID, DataRowVersion.Current)
             ms.SecurityActionKey = "SetManagement.SELECT"
             WinController.TransferControlAsync(ms, AddressOf Me.LoadTempFeaturesOnSetCompleted)
             UpdateAsyncProcessesRunning(1)
@@ -266,7 +266,7 @@ Partial Public Class ConfiguredSetDevice
         End RaiseEvent
     End Event
 
-    Public ReadOnly Property SetDeviceSchema As SetDevice
+    Public ReadOnly Property SetDeviceSchema As Unique.CAIRS.Common.Schema.View.SetDevice
         Get
             Return _setDevice
         End Get
@@ -374,7 +374,7 @@ Partial Public Class ConfiguredSetDevice
     Public ReadOnly Property SetTypeCategory As Unique.CAIRS.Common.Schema.SetType.CategoryType
         Get
             If SetType IsNot Nothing Then
-                Return CType(SetTypeRow(SetDeviceSchema.Fn(SetDevice.Fields.TypeCat, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
+                Return CType(SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.TypeCat, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
             End If
             ' For an enum-typed property, Nothing returns the zero value of CategoryType.
             Return Nothing
@@ -389,23 +389,23 @@ Partial Public Class ConfiguredSetDevice
 
     Public ReadOnly Property TotalStandardGroups As Integer
         Get
-            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(SetDevice.Fields.TotalStandardGroups, False)))
+            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.TotalStandardGroups, False)))
         End Get
     End Property
 
     Public ReadOnly Property TotalSoftGroups As Integer
         Get
-            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(SetDevice.Fields.TotalSoftGroups, False)))
+            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.TotalSoftGroups, False)))
         End Get
     End Property
     Public ReadOnly Property TotalFeatureGroups As Integer
         Get
-            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(SetDevice.Fields.TotalFeatureGroups, False)))
+            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.TotalFeatureGroups, False)))
         End Get
     End Property
     Public ReadOnly Property TotalExpansionGroups As Integer
         Get
-            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(SetDevice.Fields.TotalExpansionGroups, False)))
+            Return CInt(SetType.Tables(Me._setDevice.ViewName).Rows.Item(0).Item(Me._setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.TotalExpansionGroups, False)))
         End Get
     End Property
     Private Sub LoadGroups()
@@ -418,7 +418,7 @@ Partial Public Class ConfiguredSetDevice
         For Each row As DataRow In SetType.Tables(dt.TableName).Rows
             Dim addLoc As Dictionary(Of Guid, List(Of ButtonAppearance))
             addLoc = Nothing
-            If CInt(row.Item(SetTypeButton.Fields.Category.ToString)) = SetTypeButton.ButtonCategory.Standard Then
+            If CInt(row.Item(SetTypeButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                 ' The setup problem is recorded as a column error on the device row rather than
                 ' thrown. The loop carries on and the button group is still added. The check only
                 ' applies when SetTypeForPort is nonzero.
@@ -426,17 +426,17 @@ Partial Public Class ConfiguredSetDevice
                     DeviceRow.SetColumnError(ConfSetDeviceSchema.Fn(SetDev.Fields.SetTypeGUID, False), "Set Type Setup Issue:  This set cannot be loaded.  The set type, '" & setTypeName & "' does not have a standard button group defined, but this set does have standard buttons.  Please correct this issue in the Set Type Management Utility under the System Admin menu or contact your system administrator with this information.")
                 End If
                 addLoc = StandardGroups
-            ElseIf CInt(row.Item(SetTypeButton.Fields.Category.ToString)) = SetTypeButton.ButtonCategory.Soft Then
+            ElseIf CInt(row.Item(SetTypeButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey Then
                 If TotalSoftGroups = 0 AndAlso SetTypeForPort <> 0 Then
                     DeviceRow.SetColumnError(ConfSetDeviceSchema.Fn(SetDev.Fields.SetTypeGUID, False), "Set Type Setup Issue:  This set cannot be loaded.  The set type, '" & setTypeName & "' does not have a softkey button group defined, but this set does have softkey buttons.  Please correct this issue in the Set Type Management Utility under the System Admin menu or contact your system administrator with this information.")
                 End If
                 addLoc = SoftGroups
-            ElseIf CInt(row.Item(SetTypeButton.Fields.Category.ToString)) = SetTypeButton.ButtonCategory.Feature Then
+            ElseIf CInt(row.Item(SetTypeButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Feature Then
                 If TotalFeatureGroups = 0 AndAlso SetTypeForPort <> 0 Then
                     DeviceRow.SetColumnError(ConfSetDeviceSchema.Fn(SetDev.Fields.SetTypeGUID, False), "Set Type Setup Issue:  This set cannot be loaded.  The set type, '" & setTypeName & "' does not have a feature button group defined, but this set does have feature buttons.  Please correct this issue in the Set Type Management Utility under the System Admin menu or contact your system administrator with this information.")
                 End If
                 addLoc = FeatureGroups
-            ElseIf CInt(row.Item(SetTypeButton.Fields.Category.ToString)) = SetTypeButton.ButtonCategory.Expansion Then
+            ElseIf CInt(row.Item(SetTypeButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion Then
                 If TotalExpansionGroups = 0 AndAlso SetTypeForPort <> 0 Then
                     DeviceRow.SetColumnError(ConfSetDeviceSchema.Fn(SetDev.Fields.SetTypeGUID, False), "Set Type Setup Issue:  This set cannot be loaded.  The set type, '" & setTypeName & "' does not have a Expansion button group defined, but this set does have feature buttons.  Please correct this issue in the Set Type Management Utility under the System Admin menu or contact your system administrator with this information.")
                 End If
@@ -465,7 +465,7 @@ Partial Public Class ConfiguredSetDevice
             Dim physicalButtonNumber As Integer
             physicalButtonNumber = CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.PortNumber, False)))
 
-            If CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.Button_Type, False))) = SetTypeButton.ButtonCategory.Standard Then
+            If CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.Button_Type, False))) = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                 ' Only the standard lookup is guarded. A missing key shows the message, leaves
                 ' addLoc as Nothing and skips the row. A missing key in the soft, feature or
                 ' expansion dictionaries throws out of the loop.
@@ -477,15 +477,15 @@ Partial Public Class ConfiguredSetDevice
                 End Try
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Standard
 
-            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = SetTypeButton.ButtonCategory.Soft Then
+            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey Then
                 addLoc = Me.SoftGroups(physicalButtonGuid)
-                type = Unique.DTO.Table.SetTypeButton.ButtonType.Soft
+                type = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey
 
-            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = SetTypeButton.ButtonCategory.Feature Then
+            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Feature Then
                 addLoc = Me.FeatureGroups(physicalButtonGuid)
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Feature
 
-            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = SetTypeButton.ButtonCategory.Expansion Then
+            ElseIf CInt(row(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion Then
                 addLoc = Me.ExpansionGroups(physicalButtonGuid)
                 type = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion
 
@@ -504,10 +504,10 @@ Partial Public Class ConfiguredSetDevice
                         Case SetBtn.ConfiguredSetButtonType.Number
                             app.Appearance = ButtonAppearance.AppearanceType.Number
                             app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.Label, physicalButtonNumber, type, 0, DataRowVersion.Current)
-                        Case SetBtn.ConfiguredSetButtonType.CpuGroup
+                        Case SetBtn.ConfiguredSetButtonType.CPU
                             app.Appearance = ButtonAppearance.AppearanceType.CpuGroup
-                            app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.CpuGroupGuid, physicalButtonNumber, type, 0, DataRowVersion.Current)
-                        Case SetBtn.ConfiguredSetButtonType.IntercomGroup
+                            app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.CallPickUpGroupGUID, physicalButtonNumber, type, 0, DataRowVersion.Current)
+                        Case SetBtn.ConfiguredSetButtonType.Intercom
                             app.Appearance = ButtonAppearance.AppearanceType.IntercomGroup
                             app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.IntercomGroupGuid, physicalButtonNumber, type, 0, DataRowVersion.Current)
                         Case SetBtn.ConfiguredSetButtonType.Feature

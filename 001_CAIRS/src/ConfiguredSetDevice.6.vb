@@ -20,29 +20,29 @@ Partial Public Class ConfiguredSetDevice
         ' button number, or Nothing when no group has it.
         Select Case btnType
             Case Unique.DTO.Table.SetTypeButton.ButtonType.Standard
-                If (StandardGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).Count > 0) Then
-                    Return StandardGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).First.Value.Where(Function(r) r.PrimaryKey = btnNumber).First
+                If (StandardGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).Count > 0) Then
+                    Return StandardGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).First.Value.Where(Function(r) r.ButtonNumber = btnNumber).First
                 Else
                     Return Nothing
                 End If
 
-            Case Unique.DTO.Table.SetTypeButton.ButtonType.Soft
-                If (SoftGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).Count > 0) Then
-                    Return SoftGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).First.Value.Where(Function(r) r.PrimaryKey = btnNumber).First
+            Case Unique.DTO.Table.SetTypeButton.ButtonType.Softkey
+                If (SoftGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).Count > 0) Then
+                    Return SoftGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).First.Value.Where(Function(r) r.ButtonNumber = btnNumber).First
                 Else
                     Return Nothing
                 End If
 
             Case Unique.DTO.Table.SetTypeButton.ButtonType.Feature
-                If (FeatureGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).Count > 0) Then
-                    Return FeatureGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).First.Value.Where(Function(r) r.PrimaryKey = btnNumber).First
+                If (FeatureGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).Count > 0) Then
+                    Return FeatureGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).First.Value.Where(Function(r) r.ButtonNumber = btnNumber).First
                 Else
                     Return Nothing
                 End If
 
             Case Unique.DTO.Table.SetTypeButton.ButtonType.Expansion
-                If (ExpansionGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).Count > 0) Then
-                    Return ExpansionGroups.Where(Function(p) p.Value.Where(Function(q) q.PrimaryKey = btnNumber).Count > 0).First.Value.Where(Function(r) r.PrimaryKey = btnNumber).First
+                If (ExpansionGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).Count > 0) Then
+                    Return ExpansionGroups.Where(Function(p) p.Value.Where(Function(q) q.ButtonNumber = btnNumber).Count > 0).First.Value.Where(Function(r) r.ButtonNumber = btnNumber).First
                 Else
                     Return Nothing
                 End If
@@ -87,6 +87,8 @@ Partial Public Class ConfiguredSetDevice
     End Function
 
 #Region " Async Procedure "
+
+    Private _SetType_PrimaryNumberButtonChanged As Boolean
 
     Public Property SetType_PrimaryNumberButtonChanged() As Boolean
 
@@ -279,7 +281,7 @@ Partial Public Class ConfiguredSetDevice
                 SetType_PrimaryNumberButtonChanged = True
 
                 If Buttons IsNot Nothing Then
-                    SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PrimaryNumberButton, GetLowestButtonNumber(), False)
+                    SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Primary_Number_Button, GetLowestButtonNumber(), False)
                 End If
 
                 Dim portGuid = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current)
@@ -300,8 +302,8 @@ Partial Public Class ConfiguredSetDevice
                         Continue For
                     End If
 
-                    Dim setButtonNumber = CInt(r(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber, False)))
-                    Dim btnType = CType(r(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonType, False)), Unique.DTO.Table.SetTypeButton.ButtonType)
+                    Dim setButtonNumber = CInt(r(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)))
+                    Dim btnType = CType(r(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), Unique.DTO.Table.SetTypeButton.ButtonType)
                     Dim secBtnAppenearance As ButtonAppearance
                     Dim parentBtnType = CInt(r(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ParentButtonType, False)))
 
@@ -343,7 +345,7 @@ Partial Public Class ConfiguredSetDevice
                 'don't update set name if set template has updated it
                 If _changingSetTypeAsResultOfSetTemplateChange = False OrElse (_changingSetTypeAsResultOfSetTemplateChange = True AndAlso String.IsNullOrEmpty(Convert.ToString(_setTemplate(SetTemplateSchema.Fn(Unique.CAIRS.Common.Schema.SetTemplate.Fields.DESCRIPTION, False)))) = True) Then
 
-                    SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetName, SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetName, False)), False)
+                    SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Set_Name_In_Switch, SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetName, False)), False)
 
                 End If
 
@@ -355,7 +357,7 @@ Partial Public Class ConfiguredSetDevice
                 'V4.0.4.10916 05/05/11
                 If requires_RAX_CXGRP Is Nothing OrElse requires_RAX_CXGRP = True Then
 
-                    If SwitchType = Unique.DTO.Table.Switch.SwitchType.Cisco AndAlso requires_RAX_CXGRP.HasValue Then
+                    If SwitchType = Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager AndAlso requires_RAX_CXGRP.HasValue Then
 
                         Dim currentDL As DataRow
 
@@ -500,7 +502,7 @@ Partial Public Class ConfiguredSetDevice
         ' throws.
         minButton = newSet.Tables("SetTypeVirtualButton").Select().Select(Function(p) CInt(p.Item(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))).Min()
 
-        Dim pbv As Object = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PrimaryNumberButton, DataRowVersion.Current)
+        Dim pbv As Object = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Primary_Number_Button, DataRowVersion.Current)
 
         ' A null primary button falls back to PrimaryKey for the comparison.
         If pbv Is DBNull.Value Then
@@ -510,16 +512,16 @@ Partial Public Class ConfiguredSetDevice
         'After changing the set type the devices primary button will be different.
         If minButton <> CInt(pbv) Then
             'ENH 25/03/2011 (4.0.13)
-            SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PrimaryNumberButton, minButton, False)
+            SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Primary_Number_Button, minButton, False)
 
             'Renumber every button so that the numbers start at the lowest button. 
             For Each row As DataRow In Buttons.Select().OrderBy(Function(p) p.Field(Of Integer)(ConfSetButtonSchema.ButtonNumberColumn.Key)).ThenBy(Function(p) p.Field(Of Integer)(ConfSetButtonSchema.SequenceColumn.Key))
 
-                Dim buttonNumber = CInt(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber, False)))
-                Dim btnType = CType(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonType, False)), Unique.DTO.Table.SetTypeButton.ButtonType)
+                Dim buttonNumber = CInt(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)))
+                Dim btnType = CType(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), Unique.DTO.Table.SetTypeButton.ButtonType)
                 Dim parentBtnType = CInt(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ParentButtonType, False)))
 
-                row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber, False)) = minButton
+                row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)) = minButton
                 minButton += 1
 
             Next

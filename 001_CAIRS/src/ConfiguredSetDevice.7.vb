@@ -65,7 +65,7 @@ Partial Public Class ConfiguredSetDevice
             For Each row As DataRow In newDs.Tables("FeatureKeyMapFeaturesDetailed").Rows
                 Dim btnNumber = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString), Integer)
                 Dim btnType = CType(row(FeatureKeyMapFeaturesDetailed.Fields.Button_Type.ToString), ButtonType)
-                If btnNumber = PrimaryKey AndAlso btnType = ButtonType.Button Then
+                If btnNumber = PrimaryKey AndAlso btnType = ButtonType.Standard Then
                     ' On a CAMA switch a map that covers the primary key is allowed. The flag then
                     ' also skips the overwrite prompt below.
                     If SwitchType = Unique.DTO.Table.Switch.SwitchType.CAMA Then primaryKeyWouldBeOverwritten = True
@@ -75,7 +75,7 @@ Partial Public Class ConfiguredSetDevice
                         ' Puts the field back to its Original value. _cancelFkmChange makes the
                         ' next LoadFeatureKeyMap call a no-op, so this reset does not start
                         ' another load.
-                        SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Original), False)
+                        SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Original), False)
                         Exit Sub
                     End If
                 End If
@@ -87,7 +87,7 @@ Partial Public Class ConfiguredSetDevice
                     Dim result = DisplayMessage.Show("This Feature Key Map would overwrite existing information. Do you want to continue?", "Feature Key Map", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If result = System.Windows.Forms.DialogResult.No Then
                         _cancelFkmChange = True
-                        SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Original), False)
+                        SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Original), False)
                         Exit Sub
                     End If
                     Exit For
@@ -163,13 +163,13 @@ Partial Public Class ConfiguredSetDevice
         retval.HashTable("OnLoad") = onLoad
 
 
-        Dim setTypeGuid As Object = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetType, DataRowVersion.Current)
+        Dim setTypeGuid As Object = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current)
         ' The set type table must have at least one row, or this throws.
-        Dim numAddOns As Object = SetType.Tables(_setDevice.ViewName).Rows(0)(_setDevice.Fn(SetDevice.Fields.NumAddOns, False))
+        Dim numAddOns As Object = SetType.Tables(_setDevice.ViewName).Rows(0)(_setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.NumAddOns, False))
 
-        If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Proposed)) = False Then
+        If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Proposed)) = False Then
             Dim newModel As New ModelState("FeatureKeyMapFeaturesDetailed.LIST.LISTFKMFEATS")
-            newModel.HashTable.Add("GUID", GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Proposed))
+            newModel.HashTable.Add("GUID", GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Proposed))
             newModel.HashTable.Add("SwitchType", SwitchType)
             newModel.HashTable.Add("SetTypeGuid", setTypeGuid)
             newModel.HashTable.Add("AddOnCount", numAddOns)
@@ -177,9 +177,9 @@ Partial Public Class ConfiguredSetDevice
             newModel.SecurityActionKey = "SetManagement.SELECT"
             retval.ModelList.Add(newModel)
         End If
-        If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Original)) = False Then
+        If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Original)) = False Then
             Dim existingModel As New ModelState("FeatureKeyMapFeaturesDetailed.LIST.LISTFKMFEATS")
-            existingModel.HashTable.Add("GUID", GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Original))
+            existingModel.HashTable.Add("GUID", GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Original))
             existingModel.HashTable.Add("SwitchType", SwitchType)
             existingModel.HashTable.Add("SetTypeGuid", setTypeGuid)
             existingModel.HashTable.Add("AddOnCount", numAddOns)
@@ -211,11 +211,11 @@ Partial Public Class ConfiguredSetDevice
     End Function
 
     Private Sub RemoveFeatureKeyMap()
-        Dim fkmGuid As Guid = GuidHelper.ObjectToGuid(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DataRowVersion.Current))
+        Dim fkmGuid As Guid = GuidHelper.ObjectToGuid(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Current))
         ' Nothing is done when no map is set, so the field is not marked as changed.
         If fkmGuid = Guid.Empty Then Exit Sub
 
-        SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, DBNull.Value, False)
+        SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DBNull.Value, False)
 
     End Sub
 
@@ -262,8 +262,8 @@ Partial Public Class ConfiguredSetDevice
                 _changingSetTypeAsResultOfSetTemplateChange = True
                 ' The dropdown row is imported before the value is set, so the new set type has a
                 ' display row.
-                SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetType, False))).ImportRow(ds.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetType, False))).Rows(0)) 'Add to dropdown table so it can be displayed
-                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetType, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.SetType, False)), False) 'Set value of DropDown
+                SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, False))).ImportRow(ds.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, False))).Rows(0)) 'Add to dropdown table so it can be displayed
+                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.SetType, False)), False) 'Set value of DropDown
             End If
 
             SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.LastScript, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.LastConfigureScript, False)), False)
@@ -271,11 +271,11 @@ Partial Public Class ConfiguredSetDevice
             If Not setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False)) Is DBNull.Value Then
                 ' The same applies to the feature key map: its dropdown row is imported before its
                 ' value is set.
-                SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, False))).ImportRow(ds.Tables(Displays.DropDownTableName(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False))).Rows(0)) 'Add to dropdown table so it can be displayed
-                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMap, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False)), False) 'Set value of DropDown
+                SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, False))).ImportRow(ds.Tables(Displays.DropDownTableName(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False))).Rows(0)) 'Add to dropdown table so it can be displayed
+                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False)), False) 'Set value of DropDown
             End If
 
-            SetScriptFieldToValue(SetTemplateSchema.TableName, SetTemplateSchema.Fn(SetTemplate.Fields.LastConfigureScript, False), GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.LastScript, DataRowVersion.Current), PrimaryKey, ButtonType.Button, True, False, False, SwitchScriptTableAssoc.DataRowState.Modified, "", True)
+            SetScriptFieldToValue(SetTemplateSchema.TableName, SetTemplateSchema.Fn(SetTemplate.Fields.LastConfigureScript, False), GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.LastScript, DataRowVersion.Current), PrimaryKey, ButtonType.Standard, True, False, False, SwitchScriptTableAssoc.DataRowState.Modified, "", True)
 
             ' The feature package is loaded last, after the set type and feature key map have been
             ' applied.
@@ -307,12 +307,12 @@ Partial Public Class ConfiguredSetDevice
         ' On load the saved template (Current) is used. Otherwise the user's new choice (Proposed)
         ' is used.
         If onLoad Then
-            If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PartTemplate, DataRowVersion.Current)) = False Then
-                setTemplateGuid = GuidHelper.ObjectToGuid(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PartTemplate, DataRowVersion.Current))
+            If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTemplateGUID, DataRowVersion.Current)) = False Then
+                setTemplateGuid = GuidHelper.ObjectToGuid(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTemplateGUID, DataRowVersion.Current))
             End If
         Else
-            If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PartTemplate, DataRowVersion.Proposed)) = False Then
-                setTemplateGuid = GuidHelper.ObjectToGuid(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.PartTemplate, DataRowVersion.Proposed))
+            If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTemplateGUID, DataRowVersion.Proposed)) = False Then
+                setTemplateGuid = GuidHelper.ObjectToGuid(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTemplateGUID, DataRowVersion.Proposed))
             End If
         End If
 
@@ -343,8 +343,8 @@ Partial Public Class ConfiguredSetDevice
     Private Sub LoadFeaturePackageCompleted(ByVal s As Object, ByVal e As ModelState)
         UpdateAsyncProcessesRunning(-1)
         Dim ds As DataSet = e.GetValueFromHash(Of DataSet)("DataSet")
-        Dim newList As List(Of Guid) = GetNewFeatureCodeGuidsForButton(PrimaryKey, ButtonType.Button, 0)
-        Dim existingList As List(Of Guid) = GetExistingFeatureCodeGuidsForButton(PrimaryKey, ButtonType.Button, 0)
+        Dim newList As List(Of Guid) = GetNewFeatureCodeGuidsForButton(PrimaryKey, ButtonType.Standard, 0)
+        Dim existingList As List(Of Guid) = GetExistingFeatureCodeGuidsForButton(PrimaryKey, ButtonType.Standard, 0)
 
         Dim featPackageSchema As New SwitchFeaturesByPackageDetailed
         For Each row As DataRow In ds.Tables(0).Rows
@@ -354,13 +354,13 @@ Partial Public Class ConfiguredSetDevice
             newList.Add(featGuid)
         Next
 
-        LoadFeaturesOntoButton(PrimaryKey, ButtonType.Button, newList, False, False, True, False, Nothing)
+        LoadFeaturesOntoButton(PrimaryKey, ButtonType.Standard, newList, False, False, True, False, Nothing)
     End Sub
 
     Private Sub LoadFeaturePackage(ByVal featPkgGuid As Guid)
         Dim retval As New ModelState("SwitchFeaturesByPackageDetailed.LIST")
         retval.HashTable.Add("GUID", featPkgGuid)
-        retval.HashTable.Add(SWITCH_GUID, GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Switch, DataRowVersion.Current))
+        retval.HashTable.Add(SWITCH_GUID, GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
         ' The features are limited to the category from SetTypeForPort and to the set's current
         ' switch.
         retval.HashTable.Add("Category", SetTypeForPort)
@@ -445,11 +445,11 @@ Partial Public Class ConfiguredSetDevice
 
     Private Sub GetNumberPlanDetails(ByVal btnNumber As Integer, ByVal btnType As ButtonType)
         ' A button with no commercial number has no number plan to look up.
-        If GuidHelper.IsGuidValueEmpty(GetButtonValue(ConfiguredSetButton.Fields.CommercialNumberGuid, btnNumber, btnType, 0, DataRowVersion.Current)) Then Exit Sub
+        If GuidHelper.IsGuidValueEmpty(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)) Then Exit Sub
 
         Dim numberListActionKey As String = GetNumberListAction(btnNumber)
         Dim retval As New Unique.Utilities.ModelState("NumberPlanListing.SELECT.GetNumberGuidBySiteAndSwitchIgnoreReserved")
-        retval.HashTable("GUID") = GetButtonValue(ConfiguredSetButton.Fields.CommercialNumberGuid, btnNumber, btnType, 0, DataRowVersion.Current)
+        retval.HashTable("GUID") = GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
         ' The button number and type go with the request, so the completion handlers know which
         ' button to update.
         retval.HashTable("ButtonNumber") = btnNumber
@@ -462,12 +462,12 @@ Partial Public Class ConfiguredSetDevice
 
     Public Function AddNewCommericalNumber(ByVal number As String, ByVal btnNumber As Integer, ByVal btnType As ButtonType, Optional ByVal btnChannel As Integer = 0) As Guid
         Dim retval As New Unique.Utilities.ModelState("NumberPlanListing.INSERT.AddCommercialNumber")
-        retval.HashTable.Add("Site_GUID", GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Site, DataRowVersion.Current))
+        retval.HashTable.Add("Site_GUID", GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SiteGUID, DataRowVersion.Current))
         retval.HashTable.Add("Directory_Main", number)
 
         ' This is a synchronous call, so the new number's GUID is available on the next line.
         WinController.TransferControl(retval)
-        Dim dropDownTable As String = Displays.DropDownTableName(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.CommercialNumberGuid, False))
+        Dim dropDownTable As String = Displays.DropDownTableName(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID, False))
 
         Dim g As Guid = retval.GetValueFromHash(Of Guid)("ReturnValue")
         ' The row is added only when this GUID is not yet in the dropdown table. This keeps one
@@ -477,7 +477,7 @@ Partial Public Class ConfiguredSetDevice
         ' number.
         If rows.Length = 0 Then SetRecord.Tables(dropDownTable).Rows.Add(New Object() {g, number})
 
-        SetButtonValue(ConfiguredSetButton.Fields.CommercialNumberGuid, g, btnNumber, btnType, btnChannel)
+        SetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, g, btnNumber, btnType, btnChannel)
 
         Return g
 

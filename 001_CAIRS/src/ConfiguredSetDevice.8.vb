@@ -28,13 +28,13 @@ Partial Public Class ConfiguredSetDevice
 
         Dim numbers = From r In Me.Buttons.Select()
                       Where Not r.RowState = DataRowState.Deleted AndAlso Not DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False)), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Cpu
-                      Select Button_Number = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber, False)), Integer),
-                             Button_Type = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonType, False)), ButtonType),
-                             Button_Channel = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonChannel, False)), Integer)
+                      Select Button_Number = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)), Integer),
+                             Button_Type = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), ButtonType),
+                             Button_Channel = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel, False)), Integer)
         Dim number As String
 
         For Each btn In numbers
-            number = Me.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, btn.Button_Number, btn.Button_Type, btn.Button_Channel, DataRowVersion.Current)
+            number = Me.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btn.Button_Number, btn.Button_Type, btn.Button_Channel, DataRowVersion.Current)
             Me.LoadNumberFromDatabase(number, btn.Button_Number, btn.Button_Type, btn.Button_Channel, False)
         Next
     End Sub
@@ -62,7 +62,7 @@ Partial Public Class ConfiguredSetDevice
         modelStateGetNumber = New ModelState("NumberPlanListing.SELECT.GetNumberGuidBySiteAndSwitch")
         ' Site and switch come from the Current row version, so unsaved edits to either one
         ' affect the lookup.
-        modelStateGetNumber.HashTable.Add("Site_GUID", Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetSiteGUID, DataRowVersion.Current))
+        modelStateGetNumber.HashTable.Add("Site_GUID", Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.SiteGUID, DataRowVersion.Current))
         modelStateGetNumber.HashTable.Add(SWITCH_GUID, Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
         modelStateGetNumber.HashTable.Add("Directory_Main", number)
         modelStateGetNumber.HashTable.Add("SubAction", strGetNumberListSubaction)
@@ -100,12 +100,12 @@ Partial Public Class ConfiguredSetDevice
                     Space(3) & "2.  Number is reserved by another user"
             End If
 
-            Me.GetButton(btnNumber, btnType, btnChannel).SetColumnError(Me._confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, False), strErrorMessage)
+            Me.GetButton(btnNumber, btnType, btnChannel).SetColumnError(Me._confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, False), strErrorMessage)
 
             ' The primary button (pack type, channel 0) is mirrored on the device row, so its
             ' error is shown there instead of in a message box.
-            If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Pack AndAlso btnChannel = 0 Then
-                Me.DeviceRow.SetColumnError(Me._confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, False), strErrorMessage)
+            If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Standard AndAlso btnChannel = 0 Then
+                Me.DeviceRow.SetColumnError(Me._confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, False), strErrorMessage)
             Else
                 DisplayMessage.Show(strErrorMessage)
             End If
@@ -115,7 +115,7 @@ Partial Public Class ConfiguredSetDevice
             ' if we do not have permission to use number, do not return the guid,
             ' we will generate an error while remains in cell during cell exit
             If dsGetNumber IsNot Nothing AndAlso dsGetNumber.Tables(schemaDirectoryNumber.ViewName).Rows.Count > 0 Then
-                Me.GetButton(btnNumber, btnType, btnChannel).SetColumnError(Me._confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, False), String.Empty)
+                Me.GetButton(btnNumber, btnType, btnChannel).SetColumnError(Me._confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, False), String.Empty)
                 ' When several rows match, only the first row's GUID is used.
                 numberGuid = DirectCast(dsGetNumber.Tables(schemaDirectoryNumber.ViewName).Rows(0)("GUID"), Guid)
             End If
@@ -138,9 +138,9 @@ Partial Public Class ConfiguredSetDevice
             Dim btnType As ButtonType = CType(e.HashTable("ButtonType"), ButtonType)
 
             ' Set error for row/cell
-            Me.GetButton(btnNumber, btnType, 0).SetColumnError(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, False), errorMsg)
+            Me.GetButton(btnNumber, btnType, 0).SetColumnError(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, False), errorMsg)
 
-            If btnNumber = Me.PrimaryKey AndAlso btnType = 0 Then Me.DeviceRow.SetColumnError(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, False), errorMsg)
+            If btnNumber = Me.PrimaryKey AndAlso btnType = 0 Then Me.DeviceRow.SetColumnError(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, False), errorMsg)
         End If
     End Sub
 
@@ -160,10 +160,10 @@ Partial Public Class ConfiguredSetDevice
 
         ' An empty GUID means the number was cleared. In that case nothing is reserved and
         ' oldNumberTransGuid stays Guid.Empty in the NumberChanged event.
-        If Not GuidHelper.IsGuidValueEmpty(Me.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, btnNumber, btnType, btnChannel, DataRowVersion.Current)) Then
+        If Not GuidHelper.IsGuidValueEmpty(Me.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)) Then
             'There will be a new reservable item
 
-            oldNumberTransGuid = Me.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, btnNumber, btnType, btnChannel, DataRowVersion.Current)
+            oldNumberTransGuid = Me.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)
 
             newNumberSwitchGuid = Me.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.DirectoryLineTransSwitchGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)
 
@@ -172,14 +172,14 @@ Partial Public Class ConfiguredSetDevice
             ConfiguredSets.ReserveItems.ReserveItem(Me.AssignmentGuid, "NumberPlanListing", oldNumberTransGuid, btnNumber, btnType, AddressOf ReserveNumberCompleted)
         End If
 
-        newButtonDisplay = Me.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, btnNumber, btnType, btnChannel, DataRowVersion.Current)
+        newButtonDisplay = Me.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)
 
         btnAppearance = Me.GetButtonAppearance(btnNumber, btnType)
         If btnAppearance IsNot Nothing Then
             btnAppearance.ButtonDisplay = newButtonDisplay
         End If
 
-        If Me.UseWopr AndAlso Not GuidHelper.IsGuidValueEmpty(Me.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, btnNumber, btnType, btnChannel, DataRowVersion.Current)) Then
+        If Me.UseWopr AndAlso Not GuidHelper.IsGuidValueEmpty(Me.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)) Then
             Dim regexKeyNumber As String
             Dim oldFeatures As String
             Dim newFeatures As String
@@ -187,10 +187,10 @@ Partial Public Class ConfiguredSetDevice
             ' The Original row version gives the number as it was before the edit. When that
             ' is empty, the new number is used instead, so the replacements below only swap
             ' the placeholder token for the current number.
-            oldNumberAlt = Me.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, btnNumber, btnType, btnChannel, DataRowVersion.Original)
+            oldNumberAlt = Me.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, btnChannel, DataRowVersion.Original)
             If String.IsNullOrEmpty(oldNumberAlt) Then oldNumberAlt = newButtonDisplay
 
-            If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Pack AndAlso btnChannel = 0 Then
+            If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Standard AndAlso btnChannel = 0 Then
                 Me.SetSpecialSwitchField(Common.Schema.SpecializedSwitchFields.Fields.DirectoryLine, newButtonDisplay)
 
                 Me.SetScriptFieldToValue(Me.SpecializedSwitchFieldsSchema.TableName, Me.SpecializedSwitchFieldsSchema.Fn(Common.Schema.SpecializedSwitchFields.Fields.DirectoryLine, False), newButtonDisplay, oldNumberAlt, btnNumber, btnType, False, False, False, "", Common.Schema.SwitchScriptTableAssoc.DataRowState.Modified, True, Guid.Empty)
@@ -237,7 +237,7 @@ Partial Public Class ConfiguredSetDevice
 
                 ' The device row's Features also holds the primary pack button's text, so it
                 ' gets the same rewrite.
-                If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Pack Then
+                If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Standard Then
                     Me.DeviceRow.Item(FEATURES) = Text.RegularExpressions.Regex.Replace(Me.DeviceRow.Item(FEATURES).ToString(), regexKeyNumber, newButtonDisplay)
                 End If
 
@@ -268,7 +268,7 @@ Partial Public Class ConfiguredSetDevice
         End If
 
         btnNumber = Me.PrimaryKey
-        btnType = ButtonType.Pack
+        btnType = ButtonType.Standard
         btnChannel = 0
     End Sub
 
@@ -342,7 +342,7 @@ Partial Public Class ConfiguredSetDevice
 
         Dim modelStatePort As ModelState = New ModelState("PortAvailableBySwitchAndSite.SELECT.CheckIfPortAvailable")
         modelStatePort.HashTable("CheckAllPorts") = False
-        modelStatePort.HashTable.Add("Site_GUID", Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetSiteGUID, DataRowVersion.Current))
+        modelStatePort.HashTable.Add("Site_GUID", Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.SiteGUID, DataRowVersion.Current))
         modelStatePort.HashTable.Add(SWITCH_GUID, Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
         modelStatePort.HashTable.Add("PortSearchKey", port)
         modelStatePort.HashTable.Add("Category", Me.SetTypeForPort)
@@ -351,9 +351,9 @@ Partial Public Class ConfiguredSetDevice
 
         Dim dsPort As DataSet = DirectCast(modelStatePort.HashTable("DataSet"), DataSet)
         If dsPort.Tables("PortAvailBySwitchAndSite_Unrsrv").Rows.Count = 0 Then
-            Me.DeviceRow.SetColumnError(Me.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, False), Convert.ToString(modelStatePort.HashTable.Item("ReturnMessage")))
+            Me.DeviceRow.SetColumnError(Me.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, False), Convert.ToString(modelStatePort.HashTable.Item("ReturnMessage")))
         Else
-            Me.DeviceRow.SetColumnError(Me.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, False), String.Empty)
+            Me.DeviceRow.SetColumnError(Me.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, False), String.Empty)
             Return DirectCast(dsPort.Tables("PortAvailBySwitchAndSite_Unrsrv").Rows(0)("GUID"), Guid)
         End If
 
@@ -367,7 +367,7 @@ Partial Public Class ConfiguredSetDevice
         Dim errorMsg As String = e.GetValueFromHash(Of String)("ErrorMsg")
 
         If Not String.IsNullOrEmpty(errorMsg) Then
-            Me.DeviceRow.SetColumnError(Me.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, False), errorMsg)
+            Me.DeviceRow.SetColumnError(Me.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, False), errorMsg)
         End If
     End Sub
 
@@ -378,19 +378,19 @@ Partial Public Class ConfiguredSetDevice
     ''' belongs to the whole set.
     ''' </summary>
     Protected Overridable Sub InternalPortChanged()
-        If Not GuidHelper.IsGuidValueEmpty(Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, DataRowVersion.Current)) Then
+        If Not GuidHelper.IsGuidValueEmpty(Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current)) Then
             Dim doReservation As Boolean = True
-            If Me.SwitchType = Unique.DTO.Table.Switch.SwitchType.DACSCO AndAlso Me.GetDeviceValueTranslated(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, DataRowVersion.Current).ToUpper() = "X" Then
+            If Me.SwitchType = Unique.DTO.Table.Switch.SwitchType.DACSCO AndAlso Me.GetDeviceValueTranslated(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current).ToUpper() = "X" Then
                 doReservation = False
             End If
             If doReservation Then
-                ConfiguredSets.ReserveItems.ReserveItem(Me.AssignmentGuid, "PortDetail", Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, DataRowVersion.Current), AddressOf ReservePortCompleted)
+                ConfiguredSets.ReserveItems.ReserveItem(Me.AssignmentGuid, "PortDetail", Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current), AddressOf ReservePortCompleted)
             End If
         End If
 
         If Me.UseWopr Then
             ' no point in processing - new value is based on the designId. User cannot enter GUID in network port pulldown
-            If GuidHelper.IsGuidValueEmpty(Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, DataRowVersion.Current)) Then
+            If GuidHelper.IsGuidValueEmpty(Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current)) Then
                 Exit Sub
             End If
 
@@ -398,10 +398,10 @@ Partial Public Class ConfiguredSetDevice
             Dim oldPort As String
             Dim regexKeyPort As String
 
-            newPort = Me.GetDeviceValueTranslated(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, DataRowVersion.Current)
-            oldPort = Me.GetDeviceValueTranslated(Common.Schema.View.ConfiguredSetDevice.Fields.ConfiguredSetPortGUID, DataRowVersion.Original)
+            newPort = Me.GetDeviceValueTranslated(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Current)
+            oldPort = Me.GetDeviceValueTranslated(Common.Schema.View.ConfiguredSetDevice.Fields.PortGUID, DataRowVersion.Original)
             If String.IsNullOrEmpty(oldPort) Then oldPort = newPort
-            Me.SetSpecialSwitchField(Common.Schema.SpecializedSwitchFields.Fields.Port, oldPort)
+            Me.SetSpecialSwitchField(Common.Schema.SpecializedSwitchFields.Fields.CurrentPort, oldPort)
 
             ' build Features regex
             regexKeyPort = String.Format("(\<\<&SetMain\.PortGUID&\>\>)|({0})", oldPort)
@@ -431,9 +431,9 @@ Partial Public Class ConfiguredSetDevice
                     Dim btnChn As Integer
                     Dim featrs As String
 
-                    btnNum = CType(btnRow(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber, False)), Integer)
-                    btnTp = CType(btnRow(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonType, False)), ButtonType)
-                    btnChn = CType(btnRow(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonChannel, False)), Integer)
+                    btnNum = CType(btnRow(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)), Integer)
+                    btnTp = CType(btnRow(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), ButtonType)
+                    btnChn = CType(btnRow(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel, False)), Integer)
 
                     featrs = Me.GetButton(btnNum, btnTp, btnChn).Item(FEATURES).ToString()
                     btnRow(FEATURES) = Text.RegularExpressions.Regex.Replace(featrs, regexKeyPort, newPort)
@@ -518,7 +518,7 @@ Partial Public Class ConfiguredSetDevice
 
     Protected Overridable Function GetNumberButtonPropertiesPaneRequiredFields() As List(Of String)
         Dim fieldList As New List(Of String)
-        fieldList.Add(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ButtonDisplay, False))
+        fieldList.Add(Me.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, False))
         Return fieldList
     End Function
 

@@ -41,12 +41,12 @@ Partial Public Class ConfiguredSetDevice
             btnType = SelectedAppearance.ButtonType
             btnChannel = SelectedAppearance.ButtonChannel
         End If
-        Select Case CInt(GetButtonValue(ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current))
-            Case CInt(ConfiguredSetButtonType.CpuButton)
+        Select Case CInt(GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current))
+            Case CInt(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU)
                 Return GetCpuButtonPropertiesPaneViewableFields()
-            Case CInt(ConfiguredSetButtonType.FeatureButton)
+            Case CInt(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature)
                 Return GetFeatureButtonPropertiesPaneViewableFields()
-            Case CInt(ConfiguredSetButtonType.IntercomButton)
+            Case CInt(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom)
                 Return GetIntercomButtonPropertiesPaneViewableFields()
             ' Covers number buttons and any other kind value.
             Case Else
@@ -128,17 +128,17 @@ Partial Public Class ConfiguredSetDevice
         ' there was none, and the button exists.
         If (LastSelectedAppearnce Is Nothing OrElse LastSelectedAppearnce.Appearance <> appearanceType) AndAlso GetButton(btnNumber, btnType, btnChannel) IsNot Nothing Then
 
-            Dim btnSpecHand As ConfiguredSetButtonType
-            btnSpecHand = CInt(GetButtonValue(ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current))
+            Dim btnSpecHand As Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType
+            btnSpecHand = CInt(GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel, DataRowVersion.Current))
             Dim fields As List(Of String) = Nothing
             Select Case btnSpecHand
-                Case ConfiguredSetButtonType.CpuButton
+                Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU
                     fields = GetCpuButtonPropertiesPaneRequiredFields()
-                Case ConfiguredSetButtonType.FeatureButton
+                Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature
                     fields = GetFeatureButtonPropertiesPaneRequiredFields()
-                Case ConfiguredSetButtonType.IntercomButton
+                Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom
                     fields = GetIntercomButtonPropertiesPaneRequiredFields()
-                Case ConfiguredSetButtonType.NumberButton
+                Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number
                     fields = GetNumberButtonPropertiesPaneRequiredFields()
             End Select
             For Each fld In fields
@@ -147,13 +147,13 @@ Partial Public Class ConfiguredSetDevice
             If LastSelectedAppearnce IsNot Nothing Then
 
                 Select Case btnSpecHand
-                    Case ConfiguredSetButtonType.CpuButton
+                    Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU
                         fields = GetCpuButtonPropertiesPaneRequiredFields()
-                    Case ConfiguredSetButtonType.FeatureButton
+                    Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature
                         fields = GetFeatureButtonPropertiesPaneRequiredFields()
-                    Case ConfiguredSetButtonType.IntercomButton
+                    Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom
                         fields = GetIntercomButtonPropertiesPaneRequiredFields()
-                    Case ConfiguredSetButtonType.NumberButton
+                    Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number
                         fields = GetNumberButtonPropertiesPaneRequiredFields()
                 End Select
                 For Each fld In fields
@@ -163,6 +163,13 @@ Partial Public Class ConfiguredSetDevice
             End If
         End If
     End Sub
+
+    ''' <summary>The schemas of the set's SetMain, DirectoryLine, DirectoryLineProperties and CallPickUpGroupMember tables (column names for the set record).</summary>
+    Public ReadOnly Property SetMainSchema As New Unique.CAIRS.Common.Schema.SetMain
+    Public ReadOnly Property DirectoryLineSchema As New Unique.CAIRS.Common.Schema.DirectoryLine
+    Public ReadOnly Property DirectoryLinePropertiesSchema As New Unique.CAIRS.Common.Schema.DirectoryLineProperties
+    Public ReadOnly Property CallPickUpGroupMemberSchema As New Unique.CAIRS.Common.Schema.CallPickUpGroupMember
+    Public ReadOnly Property AutomaticCallDistributionMemberSchema As New Unique.CAIRS.Common.Schema.AutomaticCallDistributionMember
 
     Public ReadOnly Property SpecializedSwitchFieldsSchema() As SpecializedSwitchFields
         Get
@@ -183,7 +190,7 @@ Partial Public Class ConfiguredSetDevice
                 ' Reads only the first row of the set type view. Main_InSet scripts as
                 ' Shared_Device and InSet as Shared. With no set type loaded, Shared_Device is
                 ' assumed.
-                cat = CByte(SetType.Tables(SetDeviceSchema.ViewName).Rows(0)(SetDeviceSchema.FN(SetDevice.Fields.SetCategoryId)))
+                cat = CByte(SetType.Tables(SetDeviceSchema.ViewName).Rows(0)(SetDeviceSchema.FN(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetCategoryId)))
                 If cat = Schema.SetType.CategoryType.Main_InSet Then
                     Return Schema.SetType.CategoryType.Shared_Device
                 ElseIf cat = Schema.SetType.CategoryType.InSet Then
@@ -265,10 +272,10 @@ Partial Public Class ConfiguredSetDevice
     Protected Overridable Function GetInstallDeleteScriptTableName(btnNumber As Integer, btnType As ButtonType, [delete] As Boolean) As String
         ' Only the primary key's main button scripts against SetMain. Every other button uses
         ' SetButton, for install and delete alike.
-        If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.PrimaryKeyMain Then
-            Return SetMain.SchemaInfo.TableName
+        If btnNumber = Me.PrimaryKey AndAlso btnType = ButtonType.Standard Then
+            Return Unique.CAIRS.Common.Schema.SetMain.TblName
         Else
-            Return SetButton.SchemaInfo.TableName
+            Return Unique.CAIRS.Common.Schema.SetButton.TblName
         End If
 
     End Function
@@ -281,12 +288,12 @@ Partial Public Class ConfiguredSetDevice
         Dim scriptUpdated As Boolean
         ' The button kind is looked up on channel 0 only. A missing button gives Nothing, which
         ' CInt turns into 0, so isFeatureButton tests for Nothing first.
-        Dim btnSpecHand As Object = GetButtonValue(ConfiguredSetButton.Fields.ConfiguredSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current)
-        Dim conSpecHand As ConfiguredSetButtonType = CInt(btnSpecHand)
-        Dim isFeatureButton As Boolean = btnSpecHand IsNot Nothing AndAlso conSpecHand = ConfiguredSetButtonType.FeatureButton
+        Dim btnSpecHand As Object = GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current)
+        Dim conSpecHand As Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType = CInt(btnSpecHand)
+        Dim isFeatureButton As Boolean = btnSpecHand IsNot Nothing AndAlso conSpecHand = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature
 
         If Scripts IsNot Nothing Then
-            For Each row As DataRow In Scripts.Tables(SwitchScriptParameter.TableName).Rows
+            For Each row As DataRow In Scripts.Tables(SwitchScriptParameter.TblName).Rows
 
                 If row.RowState = DataRowState.Deleted Then
                     Continue For
@@ -388,9 +395,9 @@ Partial Public Class ConfiguredSetDevice
             If String.IsNullOrEmpty(primaryTableName) Then
                 ' Without a primary table name, the changed table also serves as the script's
                 ' primary table.
-                ScriptParameters.AddScriptToCollection(tableName, rowState, GetDeviceValue(Schema.View.ConfiguredSetDevice.Fields.SetId), SetTypeCategory, btnNumber, btnType, tableName, columnName, Nothing, doAsync)
+                ScriptParameters.AddScriptToCollection(tableName, rowState, GetDeviceValue(Schema.View.ConfiguredSetDevice.Fields.GUID), SetTypeCategory, btnNumber, btnType, tableName, columnName, Nothing, doAsync)
             Else
-                ScriptParameters.AddScriptToCollection(primaryTableName, rowState, GetDeviceValue(Schema.View.ConfiguredSetDevice.Fields.SetId), SetTypeCategory, btnNumber, btnType, tableName, columnName, Nothing, doAsync)
+                ScriptParameters.AddScriptToCollection(primaryTableName, rowState, GetDeviceValue(Schema.View.ConfiguredSetDevice.Fields.GUID), SetTypeCategory, btnNumber, btnType, tableName, columnName, Nothing, doAsync)
             End If
         End If
     End Sub
@@ -437,14 +444,14 @@ Partial Public Class ConfiguredSetDevice
                 ' Iterates backwards because Delete on an Added row removes it from the
                 ' collection, which would shift later indices. Only the first matching row is
                 ' removed.
-                For i As Integer = Scripts.Tables(Schema.SwitchScriptMain.TableName).Rows.Count - 1 To 0 Step -1
-                    If Scripts.Tables(Schema.SwitchScriptMain.TableName).Rows(i).RowState = DataRowState.Deleted Then
+                For i As Integer = Scripts.Tables(Schema.SwitchScriptMain.TblName).Rows.Count - 1 To 0 Step -1
+                    If Scripts.Tables(Schema.SwitchScriptMain.TblName).Rows(i).RowState = DataRowState.Deleted Then
                         Continue For
                     End If
-                    If CInt(Scripts.Tables(Schema.SwitchScriptMain.TableName).Rows(i)("RequestBtnNumber")) = btnNumber Then
-                        If Scripts.Tables(Schema.SwitchScriptMain.TableName).Rows(i)(SwitchScriptMain.Fields.TableName.ToString).ToString() = Schema.SpecializedSwitchFields.TableName Then
-                            If CInt(Scripts.Tables(Schema.SwitchScriptMain.TableName).Rows(i)(SwitchScriptMain.Fields.ScriptType.ToString).ToString()) = 2 Then
-                                Scripts.Tables(Schema.SwitchScriptMain.TableName).Rows(i).Delete()
+                    If CInt(Scripts.Tables(Schema.SwitchScriptMain.TblName).Rows(i)("RequestBtnNumber")) = btnNumber Then
+                        If Scripts.Tables(Schema.SwitchScriptMain.TblName).Rows(i)(SwitchScriptMain.Fields.TableName.ToString).ToString() = Schema.SpecializedSwitchFields.TblName Then
+                            If CInt(Scripts.Tables(Schema.SwitchScriptMain.TblName).Rows(i)(SwitchScriptMain.Fields.ScriptType.ToString).ToString()) = 2 Then
+                                Scripts.Tables(Schema.SwitchScriptMain.TblName).Rows(i).Delete()
                                 Exit For
                             End If
                         End If
@@ -455,20 +462,20 @@ Partial Public Class ConfiguredSetDevice
             ' directory line field, matching uses PrimaryKey instead of btnNumber. Feature buttons
             ' file the script under SetButtonFeatures; otherwise it goes under the special-fields
             ' table itself.
-            SetScriptFieldToValue(Schema.SpecializedSwitchFields.TableName, Schema.SpecializedSwitchFields.Fields.AddParameter.ToString, String.Empty, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, , , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
-            SetScriptFieldToValue(Schema.SpecializedSwitchFields.TableName, Schema.SpecializedSwitchFields.Fields.DeleteParameter.ToString, String.Empty, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, , , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
+            SetScriptFieldToValue(Schema.SpecializedSwitchFields.TblName, Schema.SpecializedSwitchFields.Fields.AddParameter.ToString, String.Empty, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, , , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
+            SetScriptFieldToValue(Schema.SpecializedSwitchFields.TblName, Schema.SpecializedSwitchFields.Fields.DeleteParameter.ToString, String.Empty, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, , , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
         Else
             If Not String.IsNullOrEmpty(addFeatureCode) Then
                 SetSpecialSwitchField(Schema.SpecializedSwitchFields.Fields.AddParameter, addFeatureCode)
                 ' appendToCurrent is True here but has no effect for AddParameter, so an add code
                 ' overwrites the queued one. The delete code below is appended to what was already
                 ' queued.
-                SetScriptFieldToValue(Schema.SpecializedSwitchFields.TableName, Schema.SpecializedSwitchFields.Fields.AddParameter.ToString, addFeatureCode, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, True, , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
+                SetScriptFieldToValue(Schema.SpecializedSwitchFields.TblName, Schema.SpecializedSwitchFields.Fields.AddParameter.ToString, addFeatureCode, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, True, , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
 
             End If
             If Not String.IsNullOrEmpty(deleteFeatureCode) Then
                 SetSpecialSwitchField(Schema.SpecializedSwitchFields.Fields.DeleteParameter, deleteFeatureCode)
-                SetScriptFieldToValue(Schema.SpecializedSwitchFields.TableName, Schema.SpecializedSwitchFields.Fields.DeleteParameter.ToString, deleteFeatureCode, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, True, , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
+                SetScriptFieldToValue(Schema.SpecializedSwitchFields.TblName, Schema.SpecializedSwitchFields.Fields.DeleteParameter.ToString, deleteFeatureCode, btnNumber, btnType, Not featureFieldsOverrideCurrent, isFKM, True, , Convert.ToString(IIf(btnFeature, "SetButtonFeatures", String.Empty)), doAsync)
             End If
         End If
         ' Because doAsync is forced to False, this always runs. The feature codes are already in

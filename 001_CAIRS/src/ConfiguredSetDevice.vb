@@ -401,7 +401,7 @@ Partial Public Class ConfiguredSetDevice
                     DisplayMessage.Show("Unable to delete this multiline hunt group while it contains members")
                     ' The source set is put back to NewConfiguredSet before returning Nothing.
                     ' The new set built above is discarded.
-                    configSet.ConfigurationType = ConfigurationType.NewConfiguredSet
+                    configSet.ConfigurationType = ConfigurationType.ConfiguredSet
                     Return Nothing
                 End If
 
@@ -491,7 +491,7 @@ Partial Public Class ConfiguredSetDevice
                     ' EWSD takes the primary number from the device row, where DBNull gives 0.
                     ' Other switches use the lowest button number.
                     If SwitchType = SwitchType.EWSD Then
-                        Dim pk = GetDeviceValue(View.ConfiguredSetDevice.Fields.PrimaryNumber)
+                        Dim pk = GetDeviceValue(View.ConfiguredSetDevice.Fields.Primary_Number_Button)
                         If pk Is DBNull.Value Then
                             _primaryKey = 0
                         Else

@@ -37,20 +37,20 @@ Public NotInheritable Class ConfiguredSetEWSD
 
         ' Read untyped so DBNull can be detected. numberGuid stays Guid.Empty when the button has
         ' no number.
-        Dim btn2NumberGuid As Object = GetButtonValue(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, btnNumber, btnType, 0, DataRowVersion.Current)
+        Dim btn2NumberGuid As Object = GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
 
         If btn2NumberGuid IsNot DBNull.Value Then
-            numberGuid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, btnNumber, btnType, 0, DataRowVersion.Current)
+            numberGuid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
         End If
 
-        If btnNumber = PrimaryKey AndAlso Me.SetTypeCategory = SetType.CategoryType.V9100 Then
+        If btnNumber = PrimaryKey AndAlso Me.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.V9100 Then
             If btn2NumberGuid IsNot DBNull.Value Then
-                newNum = GetButtonValueTranslated(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, btnNumber, btnType, 0, DataRowVersion.Current)
+                newNum = GetButtonValueTranslated(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
             End If
 
             ' The next button gets the same number Guid, or Guid.Empty when there is none. For
             ' example, PrimaryKey 1 copies to button 2.
-            SetButtonValue(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, numberGuid, btnNumber + 1, btnType, 0)
+            SetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, numberGuid, btnNumber + 1, btnType, 0)
 
             ' newNum stays empty when the button has no number.
             RaiseNumberChangedEvent(Me, New NumberChangedEventArgs(newNum, numberGuid, btnNumber + 1, btnType, 0))
@@ -69,8 +69,8 @@ Public NotInheritable Class ConfiguredSetEWSD
     Private Sub PopulateButtonNumberOriginType(ByVal numberGuid As Guid, ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType, Optional ByVal btnChannel As Integer = 0)
         ' populate the button number's set type (number plan listing origin) field which is used for cos/cor dropdown list logic in NumberButtonGridDropdownBehavior
         Dim numberSetType As String = GetNumbersSetTypeFromServer(numberGuid)
-        SetSpecialSwitchField(SpecializedSwitchFields.Fields.ButtonNumberOriginType, numberSetType)
-        SetScriptFieldToValue(SpecializedSwitchFieldsSchema.TableName, SpecializedSwitchFieldsSchema.Fn(SpecializedSwitchFields.Fields.ButtonNumberOriginType), numberSetType, btnNumber, btnType)
+        SetSpecialSwitchField(Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.ButtonNumberOriginType, numberSetType)
+        SetScriptFieldToValue(SpecializedSwitchFieldsSchema.TableName, SpecializedSwitchFieldsSchema.Fn(Unique.CAIRS.Common.Schema.SpecializedSwitchFields.Fields.ButtonNumberOriginType), numberSetType, btnNumber, btnType)
     End Sub
     ''' <summary>
     ''' This is a server round trip on every call. The origin comes back in the "Name" entry of the
@@ -111,22 +111,22 @@ Public NotInheritable Class ConfiguredSetEWSD
     ''' 2 that shares button 1's number is kept.
     ''' </summary>
     Public Overrides Sub ConvertToDigital()
-        Dim btn2 As SetButton = GetButton(2, SetTypeButton.ButtonType.Number_Button)
-        If Not btn2 Is Nothing AndAlso GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, 2)) <> GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, 1)) Then
-            DeleteButton(2, SetTypeButton.ButtonType.Number_Button)
+        Dim btn2 As SetButton = GetButton(2, SetTypeButton.ButtonType.Standard)
+        If Not btn2 Is Nothing AndAlso GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 2)) <> GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 1)) Then
+            DeleteButton(2, SetTypeButton.ButtonType.Standard)
         End If
-        If GetButton(2, SetTypeButton.ButtonType.Number_Button) Is Nothing Then
+        If GetButton(2, SetTypeButton.ButtonType.Standard) Is Nothing Then
             ' add the 2nd button for backset
             _ignoreBtn2 = True
-            Dim newBtn2 As DataRow = AddNumberButton(2, SetTypeButton.ButtonType.Number_Button)
-            newBtn2(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid)) _
-               = DeviceRow(ConfSetDeviceSchema.Fn(SchemaView.ConfiguredSetDevice.Fields.Config_Set_Guid))
+            Dim newBtn2 As DataRow = AddNumberButton(2, SetTypeButton.ButtonType.Standard)
+            newBtn2(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID)) _
+               = DeviceRow(ConfSetDeviceSchema.Fn(SchemaView.ConfiguredSetDevice.Fields.GUID))
             _ignoreBtn2 = False
         End If
     End Sub
 
     Public Sub New(ByVal setGuid As Guid)
-        MyBase.New(setGuid, Switch.SwitchType.EWSD, SetManagementDerived.ConfigurationType.ECF)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.EWSD, SetManagementDerived.ConfigurationType.ConfiguredSet)
         _ewsdManager = New EWSDManagement(Me)
     End Sub
 
@@ -146,8 +146,8 @@ Public NotInheritable Class ConfiguredSetEWSD
     ''' </summary>
     Protected Overrides Function LoadInstallScriptsForExistingSetFinalCheck(ByVal btnNumber As Integer) As Boolean
         If btnNumber = 2 Then
-            If GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, 2, SetTypeButton.ButtonType.Number_Button, 0, DataRowVersion.Current)) = GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid, 1, SetTypeButton.ButtonType.Number_Button, 0, DataRowVersion.Current)) Then Return False
-            LoadDeleteButtonScript(2, SetTypeButton.ButtonType.Number_Button)
+            If GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 2, SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) = GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 1, SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then Return False
+            LoadDeleteButtonScript(2, SetTypeButton.ButtonType.Standard)
         End If
         Return True
     End Function
@@ -193,7 +193,7 @@ Public NotInheritable Class ConfiguredSetEWSD
         ' For the last analog appearance, the delete script is keyed by the configured set Guid on
         ' channel 0. It uses the number plan listing Guid column instead of the base script.
         If _ewsdManager.IsLastAnalog Then
-            Me.ScriptParameters.AddScriptToCollection(GetInstallDeleteScriptTableName(btnNumber, btnType, True), SwitchScriptTableAssoc.DataRowState.Deleted, GetDeviceValue(Of Guid)(SchemaView.ConfiguredSetDevice.Fields.Configured_Set_Guid, DataRowVersion.Current), 0, btnNumber, btnType, GetInstallDeleteScriptTableName(btnNumber, btnType, True), ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Unique_Number_Plan_Listing_Guid))
+            Me.ScriptParameters.AddScriptToCollection(GetInstallDeleteScriptTableName(btnNumber, btnType, True), SwitchScriptTableAssoc.DataRowState.Deleted, GetDeviceValue(Of Guid)(SchemaView.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), 0, btnNumber, btnType, GetInstallDeleteScriptTableName(btnNumber, btnType, True), ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID))
         Else
             MyBase.LoadDeleteButtonScript(btnNumber, btnType)
         End If

@@ -58,7 +58,7 @@ Public Class ConfiguredSetImport
         'adding all DirectoryLine columns except the ones required for sync_srcid's
         For Each Column In SetRecord.Tables("DirectoryLine").Columns
             If Column.ColumnName = "GUID" Then
-            ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.ButtonGUID.ToString Then
+            ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.SetButtonGUID.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.DirectoryNumber.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.SetGUID.ToString Then
             Else
@@ -74,7 +74,7 @@ Public Class ConfiguredSetImport
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.DirectoryLinePropertyTypeGUID.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.Name.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.Extension.ToString Then
-            ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestriction.ToString Then
+            ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString Then
             Else
                 NewColumn = New DataColumn(Column.ColumnName, Column.DataType)
                 TransferPropertiesToColumn("DirectoryLineProperties", Column.ColumnName, NewColumn, False, True)
@@ -107,8 +107,8 @@ Public Class ConfiguredSetImport
         ' Hunt group columns are optional, so a row with no group membership is still valid.
         Display.Properties.ColumnRequired(NewColumn) = False
         Table.Columns.Add(NewColumn)
-        NewColumn = New DataColumn(Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID.ToString, GetType(System.Guid))
-        TransferPropertiesToColumn("SwitchHuntGroupMember", Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID.ToString, NewColumn, False, True)
+        NewColumn = New DataColumn(Schema.SwitchHuntGroupMember.Fields.Member.ToString, GetType(System.Guid))
+        TransferPropertiesToColumn("SwitchHuntGroupMember", Schema.SwitchHuntGroupMember.Fields.Member.ToString, NewColumn, False, True)
         NewColumn.Caption = NewColumn.Caption & " (Members)"
         Display.Properties.ColumnRequired(NewColumn) = False
         Table.Columns.Add(NewColumn)

@@ -28,7 +28,7 @@ Public Class ConfiguredSetSL100
         fields.Add(DirectoryLine.Fields.CallForwardBusyNumber.ToString())
         fields.Add(DirectoryLine.Fields.CallForwardNoAnswerNumber.ToString())
         fields.Add(FEATURES)
-        fields.Add(DirectoryLineProperties.Fields.ClassOfServiceName.ToString())
+        fields.Add(DirectoryLineProperties.Fields.COSNameGUID.ToString())
         fields.Add(DirectoryLine.Fields.VoiceMailNumber.ToString())
         fields.Add(AutomaticCallDistributionMember.Fields.AutomaticCallDistributionGuid.ToString())
         fields.Add(CallPickUpGroupMember.Fields.CallPickUpGroupGuid.ToString())
@@ -44,7 +44,7 @@ Public Class ConfiguredSetSL100
 
     Public Overrides Function GetDevicePropertiesPaneViewableFields() As List(Of String)
         Dim fields As List(Of String) = MyBase.GetDevicePropertiesPaneViewableFields()
-        fields.Remove(DirectoryLineProperties.Fields.ClassOfServiceName.ToString())
+        fields.Remove(DirectoryLineProperties.Fields.COSNameGUID.ToString())
         fields.Remove(DirectoryLineProperties.Fields.CoveragePath.ToString())
         fields.Remove(DirectoryLineProperties.Fields.ClassOfServiceDescription.ToString())
         fields.Remove(DirectoryLine.Fields.VoiceMailNumber.ToString())
@@ -68,14 +68,14 @@ Public Class ConfiguredSetSL100
         If buttonPropsGrid IsNot Nothing Then
             Dim cosColumn As UltraGridColumn = buttonPropsGrid.Rows.Band.Columns(DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())
             cosColumn.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName
-            Dim cosNameColumn As UltraGridColumn = buttonPropsGrid.Rows.Band.Columns(DirectoryLineProperties.Fields.ClassOfServiceName.ToString())
+            Dim cosNameColumn As UltraGridColumn = buttonPropsGrid.Rows.Band.Columns(DirectoryLineProperties.Fields.COSNameGUID.ToString())
             cosNameColumn.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName & " Name"
         End If
     End Sub
 
 #Region "Multiline Hunt Group Methods"
     Public Overrides Function GetButtonGuidForFeatures(btnNumber As Integer, btnType As ButtonType, btnChannel As Integer) As Guid
-        Return GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLineGuid, btnNumber, btnType, btnChannel, DataRowVersion.Current)
+        Return GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLineGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)
     End Function
 
 #End Region
@@ -101,8 +101,8 @@ Public Class ConfiguredSetSL100
         Try
             ' A cleared (empty) number is not copied to dependents. The base handling above has
             ' already run.
-            If Not GuidHelper.IsGuidValueEmpty(GetButtonValue(ConfiguredSetButton.Fields.NumberGuid, btnNumber, btnType, 0, DataRowVersion.Current)) Then
-                Dim newNumberGuid As Guid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberGuid, btnNumber, btnType, 0, DataRowVersion.Current)
+            If Not GuidHelper.IsGuidValueEmpty(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)) Then
+                Dim newNumberGuid As Guid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
                 ' UseWopr is off only while dependents are rewritten. Finally restores it even if
                 ' a write throws.
                 Dim savedUseWopr As Boolean = UseWopr
@@ -111,7 +111,7 @@ Public Class ConfiguredSetSL100
                     ' Only the primary appearance drives the copy. Changing a dependent appearance
                     ' leaves the other buttons alone.
                     If GetButtonValue(Of String)(ConfiguredSetButton.Fields.Appearance, btnNumber, btnType, 0, DataRowVersion.Current) = NumberAppearanceManager.PrimaryAppearance Then
-                        Dim primaryButtonGuid As Guid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.ButtonGuid, btnNumber, btnType, 0, DataRowVersion.Current)
+                        Dim primaryButtonGuid As Guid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.GUID, btnNumber, btnType, 0, DataRowVersion.Current)
                         If Not ChangedNumbers.ContainsKey(primaryButtonGuid) Then
                             ChangedNumbers.Add(primaryButtonGuid, newNumberGuid)
                         Else
@@ -123,7 +123,7 @@ Public Class ConfiguredSetSL100
                                                                           Where btn.RowState <> DataRowState.Deleted AndAlso btn.RowState <> DataRowState.Detached AndAlso Not GuidHelper.IsGuidValueEmpty(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryButtonGuid, False))) AndAlso CType(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryButtonGuid, False)), Guid) = primaryButtonGuid
                                                                           Select btn
                         For Each dependentButton As DataRow In dependentButtons
-                            dependentButton(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberGuid, False)) = newNumberGuid
+                            dependentButton(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID, False)) = newNumberGuid
                         Next
                     End If
                 Finally
@@ -150,7 +150,7 @@ Public Class ConfiguredSetSL100
     ''' </summary>
     Default Protected Overrides ReadOnly Property UpdateCurrentButtonOnly(ByVal fldName As String) As Boolean
         Get
-            Dim fields As String() = New String() {ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonLabel, False), ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DisplayName, False), FEATURES}
+            Dim fields As String() = New String() {ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonLabel, False), ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Public_Display_Name, False), FEATURES}
             If Not fields.Contains(fldName) Then
                 Return MyBase.UpdateCurrentButtonOnly(fldName)
             Else
@@ -160,10 +160,10 @@ Public Class ConfiguredSetSL100
     End Property
 
     Protected Overrides Sub AddDirectoryLinePropertiesGuid(ByVal newBtn As DataRow)
-        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False)) = Guid.NewGuid()
+        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False)) = Guid.NewGuid()
         ' Both columns get the same new guid, which links the directory line to its properties
         ' row.
-        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineDirectoryLinePropertiesGuid, False)) = newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGuid, False))
+        newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirLinePropsGUID, False)) = newBtn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False))
     End Sub
 
     Public Overrides Sub Save()

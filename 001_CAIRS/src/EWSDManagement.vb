@@ -47,10 +47,10 @@ Friend Class EWSDManagement
         Dim dt As DataTable = e.GetValueFromHash(Of DataSet)("DataSet").Tables(dirSchema.ViewName)
         Dim btnNumber As Integer = e.GetValueFromHash(Of Integer)("ButtonNumber")
         Dim btnType As DTO.Table.SetTypeButton.ButtonType = CType(e.HashTable("ButtonType"), DTO.Table.SetTypeButton.ButtonType)
-        Dim dirGuid As Guid = _confSet.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.NumberGUID, btnNumber, btnType)
+        Dim dirGuid As Guid = _confSet.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType)
         ' Deleted rows are filtered out first because reading Item on a deleted DataRow throws.
         ' Only rows with Number 0 and the same NumberGUID count.
-        Dim results As IEnumerable(Of DataRow) = (From b As DataRow In _confSet.Buttons.Select Where b.RowState <> DataRowState.Deleted AndAlso CType(b.Item(_confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Number)), Integer) = 0 AndAlso CType(b.Item(_confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberGUID)), Guid) = dirGuid)
+        Dim results As IEnumerable(Of DataRow) = (From b As DataRow In _confSet.Buttons.Select Where b.RowState <> DataRowState.Deleted AndAlso CType(b.Item(_confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID)), Integer) = 0 AndAlso CType(b.Item(_confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID)), Guid) = dirGuid)
 
         Dim rows As IEnumerable(Of DataRow) = From row As DataRow In results
         If rows.Count > 1 Then
@@ -73,7 +73,7 @@ Friend Class EWSDManagement
         Dim vals() As String = {_confSet.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.PhoneNumber1), _confSet.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.LeaderEWSD_ControllerNumber)}
         Dim vals2() As String = {_confSet.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.PhoneNumber3), _confSet.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.MemberEWSD_ControllerNumber)}
         If vals.Contains(e.Column.ColumnName) Then
-            _confSet.SetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.DeviceGuid, DBNull.Value)
+            _confSet.SetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.GUID, DBNull.Value)
         ElseIf vals2.Contains(e.Column.ColumnName) Then
             _confSet.SetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.PhoneNumber4, DBNull.Value)
         End If
@@ -95,7 +95,7 @@ Friend Class EWSDManagement
                     If CInt(dt.Rows(0).Item(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.SetType_))) = 0 Then
                         ' The GUID sent with the request and the returned row's GUID fill the two
                         ' GUID slots. An addition carries no features table.
-                        ModifiedAnalogAppearances.Add(New Common.ModifiedAnalogAppearance(Common.ModifiedAnalogAppearance.AddOrDelete.Added, e.GetValueFromHash(Of Guid)("GUID"), CType(dt.Rows(0)(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.GUID)), Guid), Nothing))
+                        ModifiedAnalogAppearances.Add(New Common.ModifiedAnalogAppearance(Common.ModifiedAnalogAppearance.AddOrDelete.Add, e.GetValueFromHash(Of Guid)("GUID"), CType(dt.Rows(0)(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.GUID)), Guid), Nothing))
                     End If
                 End If
             End If
@@ -135,9 +135,9 @@ Friend Class EWSDManagement
         Next
         ' An empty number GUID starts no lookup, so clearing a number only removes the pending
         ' entry.
-        If Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(_confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.NumberGUID, btnNumber, btnType)) Then
+        If Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(_confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType)) Then
             Dim ms As New Unique.Utilities.ModelState("NumberPlanListing.SELECT.GetNumberGuidBySiteAndSwitchIgnoreReserved")
-            ms.HashTable.Add("GUID", _confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.NumberGUID, btnNumber, btnType))
+            ms.HashTable.Add("GUID", _confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType))
             ms.SecurityActionKey = "SetManagement.SELECT"
             WinController.TransferControlAsync(ms, AddressOf AddIfModifiedAnalogCompleted)
             _confSet.UpdateAsyncProcessesRunning(1)
@@ -169,20 +169,20 @@ Friend Class EWSDManagement
     Public Sub HandleGetDevicePropertiesPaneViewableFields(ByVal lst As List(Of String))
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.Status.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
-        lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceName.ToString)
-        lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestriction.ToString)
-        lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionName.ToString)
+        lst.Add(Common.Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString)
+        lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
+        lst.Add(Common.Schema.DirectoryLineProperties.Fields.CORNameGUID.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.NACName.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.NAC.ToString)
         lst.Add("Features")
         lst.Add(Common.Schema.CallPickUpGroupMember.Fields.DirectoryNumber.ToString)
-        lst.Add(Common.Schema.DirectoryLineProperties.Fields.Port.ToString)
+        lst.Add(Common.Schema.DirectoryLineProperties.Fields.PortGUID.ToString)
         If _confSet.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.MultilineHuntGroup Then
             lst.Add(Common.Schema.SetMain.Fields.PilotNumber.ToString)
             lst.Add(Common.Schema.DirectoryLineProperties.Fields.CPG_.ToString)
             lst.Add(Common.Schema.DirectoryLineProperties.Fields.LineType.ToString)
-            lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceData.ToString)
-            lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionData.ToString)
+            lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceDataGUID.ToString)
+            lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionDataGUID.ToString)
         End If
     End Sub
 
@@ -202,19 +202,19 @@ Friend Class EWSDManagement
             Dim classOfSvc As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
             CType(classOfSvc.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = My.Resources.Messages.SwitchClassOfServiceName_EWSD
 
-            Dim classOfSvcName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceName.ToString)
+            Dim classOfSvcName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString)
             CType(classOfSvcName.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = String.Concat(My.Resources.Messages.SwitchClassOfServiceName_EWSD, " Name")
 
-            Dim classOfRes As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestriction.ToString)
+            Dim classOfRes As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
             CType(classOfRes.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = My.Resources.Messages.SwitchClassOfRestrictionName_EWSD
 
-            Dim classOfResName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionName.ToString)
+            Dim classOfResName As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.CORNameGUID.ToString)
             CType(classOfResName.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = String.Concat(My.Resources.Messages.SwitchClassOfRestrictionName_EWSD, " Name")
 
-            Dim classOfSvcData As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceData.ToString)
+            Dim classOfSvcData As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceDataGUID.ToString)
             CType(classOfSvcData.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = String.Concat(My.Resources.Messages.SwitchClassOfServiceName_EWSD, " Data")
 
-            Dim classOfResData As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionData.ToString)
+            Dim classOfResData As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionDataGUID.ToString)
             CType(classOfResData.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = String.Concat(My.Resources.Messages.SwitchClassOfRestrictionName_EWSD, " Data")
         End If
     End Sub
@@ -250,7 +250,7 @@ Friend Class EWSDManagement
                     If m_lastAnalogAppearanceManager.SetButtonFeaturesTableCopy Is Nothing Then
                         m_lastAnalogAppearanceManager.LoadValuesForDeletingLastAnalogAppearance()
                     End If
-                    ModifiedAnalogAppearances.Add(New Common.ModifiedAnalogAppearance(Unique.CAIRS.Common.ModifiedAnalogAppearance.AddOrDelete.Deleted, dirGuid, fGuid, m_lastAnalogAppearanceManager.SetButtonFeaturesTableCopy))
+                    ModifiedAnalogAppearances.Add(New Common.ModifiedAnalogAppearance(Unique.CAIRS.Common.ModifiedAnalogAppearance.AddOrDelete.Delete, dirGuid, fGuid, m_lastAnalogAppearanceManager.SetButtonFeaturesTableCopy))
                 End If
             End Using
         Else

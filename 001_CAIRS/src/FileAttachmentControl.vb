@@ -467,7 +467,7 @@ Public Class FileAttachmentControl
         End If
     End Sub
 
-    Private Shared Sub OpenFileAttachment(ByVal attachmentDTO As AttachmentListItem, ByVal saveTargetToNewLocation As Boolean, ByVal parentForm As System.Windows.Forms.Form)
+    Friend Shared Sub OpenFileAttachment(ByVal attachmentDTO As AttachmentListItem, ByVal saveTargetToNewLocation As Boolean, ByVal parentForm As System.Windows.Forms.Form)
         Dim state As New ModelState("FileAttachments.SELECT")
         If String.IsNullOrEmpty(attachmentDTO.ExternalPath) Then
             state.HashTable("GUID") = attachmentDTO.GUID

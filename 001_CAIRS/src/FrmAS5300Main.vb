@@ -169,7 +169,7 @@ Partial Public Class FrmAS5300Main
         Dim p As New Unique.Utilities.ModelState("AS5300Phone.LIST.SelectOpenNewWorkOrder")
 
         p.HashTable("GUID") = m_detailRecordGUID
-        Unique.Utilities.WinController.TransferControl(p)
+        WinController.TransferControl(p)
 
         Dim rs As DataSet = p.HashTable("DataSet")
         Dim dt As DataTable = rs.Tables(0)

@@ -198,7 +198,7 @@ Public Class FrmCellPhoneMain
     Private Sub OpenNewWorkOrder(ByVal isTrouble As Boolean)
 
         Dim cairsActionWo As New ModelState("CellPhone.LIST.ListCellPhoneForWorkOrder")
-        cairsActionWo.HashTable("GUID") = FrmGenericEditMain.m_detailRecordGUID
+        cairsActionWo.HashTable("GUID") = m_detailRecordGUID
         WinController.TransferControl(cairsActionWo)
         Dim ds As DataSet = CType(cairsActionWo.HashTable("DataSet"), DataSet)
         Dim dtSourceInfo As DataTable
@@ -223,7 +223,7 @@ Public Class FrmCellPhoneMain
             End If
         Else
             woDataLine = New FrmParent_WorkOrderMain.BuildWoFromOutside(dtSourceInfo, woDataComponents.componentType.CompanyDirectory)
-            woDataLine.recGuid = FrmGenericEditMain.m_detailRecordGUID
+            woDataLine.recGuid = m_detailRecordGUID
         End If
 
         Dim newWo As New FrmParent_WorkOrderMain(Nothing,

@@ -51,8 +51,8 @@ Partial Class FrmConfSetDetailsNew
         ' Site and switch are read from the current row version, so the check uses any unsaved
         ' edits to the set. Category comes from the set type.
         Dim objMod As New ModelState("PortAvailableBySwitchAndSite.SELECT.CheckIfPortAvailableByGuid")
-        objMod.HashTable.Add("Site_GUID", confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SiteGUID, DataRowVersion.Current))
-        objMod.HashTable.Add("SwitchGUID", confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
+        objMod.HashTable.Add("Site_GUID", confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SiteGUID, DataRowVersion.Current))
+        objMod.HashTable.Add("SwitchGUID", confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
         objMod.HashTable.Add("GUID", portGuid)
         objMod.HashTable.Add("Category", confSet.SetTypeForPort)
         Try
@@ -78,11 +78,11 @@ Partial Class FrmConfSetDetailsNew
         If e.Column.Table.TableName = "ConnectivityPathList" Then
             ' Rows with no entity level are ignored. Only a product name change on a level 1 row
             ' updates the cable name in the scripts.
-            If e.Row(View.ConnectivityPathList.Fields.EntityLevel.ToString()) Is DBNull.Value Then
+            If e.Row(Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.EntityLevel.ToString()) Is DBNull.Value Then
                 Exit Sub
             End If
-            If CInt(e.Row(View.ConnectivityPathList.Fields.EntityLevel.ToString())) = 1 Then
-                If e.Column.ColumnName = View.ConnectivityPathList.Fields.ProductName.ToString() Then
+            If CInt(e.Row(Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.EntityLevel.ToString())) = 1 Then
+                If e.Column.ColumnName = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ProductName.ToString() Then
                     SetCableNameInScripts()
                 End If
             End If
@@ -91,7 +91,7 @@ Partial Class FrmConfSetDetailsNew
 
             ' FacilityID goes through the dropdown-aware lookup against the AMC details dataset.
             ' All other columns use the plain proposed and original values.
-            If e.Column.ColumnName = View.Connectivity.Fields.FacilityID.ToString Then
+            If e.Column.ColumnName = Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FacilityID.ToString Then
                 scriptValueByState = ScriptValueByState.GetScriptValuesWithDropdown(FacilitiesConnectivityControl1.AmcDetailsDataSet, e)
             Else
                 scriptValueByState = ScriptValueByState.GetScriptValues(e)
@@ -100,9 +100,9 @@ Partial Class FrmConfSetDetailsNew
             ' Every Connectivity column change is written to the set's scripts as an update under
             ' the Confirmation button type.
             confSet.SetScriptFieldToValue(e.Column.Table.TableName, e.Column.ColumnName, scriptValueByState.ProposedValue, scriptValueByState.OriginalValue, _
-                            confSet.PrimaryKey, SetTypeButton.ButtonType.Confirmation, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Update, True, Guid.Empty)
+                            confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Confirmation, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Update, True, Guid.Empty)
 
-            If e.Column.ColumnName = View.Connectivity.Fields.DedicatedPlant.ToString() Then
+            If e.Column.ColumnName = Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Dedicated_Plant.ToString() Then
                 ' A proposed dedicated plant value of 1 needs a port on the set. Without one, the
                 ' type is forced back to No. With one, the set's port GUID is passed to the
                 ' control.
@@ -128,8 +128,8 @@ Partial Class FrmConfSetDetailsNew
                 Dim devicerow = ugRow.GetChild(Infragistics.Win.UltraWinGrid.ChildRow.First)
                 ' The same cell text is passed as both the proposed and the original value, so the
                 ' script receives the current cable name.
-                confSet.SetScriptFieldToValue("ConnectivityPathList", View.ConnectivityPathList.Fields.ProductName.ToString(), devicerow.Cells(View.ConnectivityPathList.Fields.ProductName.ToString()).Text, _
-                                                     devicerow.Cells(View.ConnectivityPathList.Fields.ProductName.ToString()).Text, confSet.PrimaryKey, SetTypeButton.ButtonType.Confirmation, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Update, True, Guid.Empty)
+                confSet.SetScriptFieldToValue("ConnectivityPathList", Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ProductName.ToString(), devicerow.Cells(Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ProductName.ToString()).Text, _
+                                                     devicerow.Cells(Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ProductName.ToString()).Text, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Confirmation, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Update, True, Guid.Empty)
             End If
         End If
     End Sub

@@ -26,7 +26,7 @@ Partial Public Class FrmConfSetDetailsNew
             Dim rollbackConnectivity As Boolean = False
             'New or updated connectivity
             If Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0).HasVersion(DataRowVersion.Original) Then 'existing
-                Dim origDedPlantType As Unique.DTO.Table.CrossConnect.DedicatedPlant = CType(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.DedicatedPlant.ToString, DataRowVersion.Original), Unique.DTO.Table.CrossConnect.DedicatedPlant)
+                Dim origDedPlantType As Unique.DTO.Table.CrossConnect.DedicatedPlant = CType(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Dedicated_Plant.ToString, DataRowVersion.Original), Unique.DTO.Table.CrossConnect.DedicatedPlant)
                 ' Only Dedicated and Undedicated original rows get the prompt. Any other plant
                 ' type goes straight to the save with rollbackConnectivity False.
                 If origDedPlantType = Unique.DTO.Table.CrossConnect.DedicatedPlant.Dedicated OrElse origDedPlantType = Unique.DTO.Table.CrossConnect.DedicatedPlant.Undedicated Then
@@ -267,8 +267,8 @@ Partial Public Class FrmConfSetDetailsNew
             ' A deleted DataRow throws DeletedRowInaccessibleException when its current values are
             ' read, so deleted buttons are skipped before any field is touched.
             If buttonRow.RowState = DataRowState.Deleted Then Continue For
-            Dim btnNum As Integer = CInt(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.buttonNumber)))
-            Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonType)), Unique.DTO.Table.SetTypeButton.ButtonType)
+            Dim btnNum As Integer = CInt(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number)))
+            Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType)
             ' Only appearance 0 is used, so secondary appearances of the same button never add a
             ' number twice.
             Dim appp As Integer = CType(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Appearance)), Integer)
@@ -282,10 +282,10 @@ Partial Public Class FrmConfSetDetailsNew
             If CInt(confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Blank, btnNum, btnType, appp)) = 0 Then 'Blank not checked
 
                 'Add the extra information:
-                e.LstNumbersToLoad.Add(New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo With {.NumberPlanListingGuid = GuidHelper.ObjectToGuid(confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID, btnNum, btnType, appp)) _
-                                                                                                       , .DirectoryNumber = confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID, btnNum, btnType, appp) _
+                e.LstNumbersToLoad.Add(New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo With {.NumberPlanListingGuid = GuidHelper.ObjectToGuid(confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNum, btnType, appp)) _
+                                                                                                       , .DirectoryNumber = confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNum, btnType, appp) _
                                                                                                        , .ButtonNumber = CType(btnNum, Byte) _
-                                                                                                       , .IsPrimaryListing = btnNum = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Call AndAlso appp = 0})
+                                                                                                       , .IsPrimaryListing = btnNum = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard AndAlso appp = 0})
             End If
         Next
 
@@ -383,12 +383,12 @@ Partial Public Class FrmConfSetDetailsNew
             ' display text when it lands in the grid.
             Me.AddNewNumberToValueList(newGuid, value)
             'Enter the value in the cell...
-            If btnNumber = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Call Then
+            If btnNumber = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                 ' The primary Call button's number lives in the details grid; every other button's
                 ' number lives in the button properties grid.
-                Me.amcDetails.TheGrid.Rows(0).Cells(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID)).SetValue(newGuid, True)
+                Me.amcDetails.TheGrid.Rows(0).Cells(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID)).SetValue(newGuid, True)
             Else
-                Me.buttonProps.amcDisplay.TheGrid.Rows(0).Cells(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID)).SetValue(newGuid, True)
+                Me.buttonProps.amcDisplay.TheGrid.Rows(0).Cells(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID)).SetValue(newGuid, True)
             End If
             Return True
         End If
@@ -398,7 +398,7 @@ Partial Public Class FrmConfSetDetailsNew
         'Set the device - this device may be configured or it may not exist
         Dim devGUID As Guid
         ' With a DBNull device value, devGUID keeps its default of Guid.Empty.
-        If Not (confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.DeviceGuid) Is System.DBNull.Value) Then devGUID = CType(confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.DeviceGuid), Guid)
+        If Not (confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID) Is System.DBNull.Value) Then devGUID = CType(confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID), Guid)
         Dim confGUID As Guid
         If Not (confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.NumberPlanListingGuid) Is System.DBNull.Value) Then confGUID = CType(confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.NumberPlanListingGuid), Guid)
 
@@ -415,9 +415,9 @@ Partial Public Class FrmConfSetDetailsNew
     ''' drop-down table in SetRecord, so that all three show the same choices.
     ''' </summary>
     Private Sub AddNewNumberToValueList(ByVal key As Guid, ByVal value As String)
-        DirectCast(Me.buttonProps.amcDisplay.TheGrid.DisplayLayout.Bands(0).Columns(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID)).ValueList, ValueList).ValueListItems.Add(key, value)
-        DirectCast(Me.amcDetails.TheGrid.DisplayLayout.Bands(0).Columns(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID)).ValueList, ValueList).ValueListItems.Add(key, value)
-        confSet.SetRecord.Tables(Displays.DropDownTableName(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID))).Rows.Add(key, value)
+        DirectCast(Me.buttonProps.amcDisplay.TheGrid.DisplayLayout.Bands(0).Columns(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID)).ValueList, ValueList).ValueListItems.Add(key, value)
+        DirectCast(Me.amcDetails.TheGrid.DisplayLayout.Bands(0).Columns(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID)).ValueList, ValueList).ValueListItems.Add(key, value)
+        confSet.SetRecord.Tables(Displays.DropDownTableName(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID))).Rows.Add(key, value)
     End Sub
     Private Sub amcNumberSelectionChanged(ByVal s As Object, ByVal e As NumberDropDetailsChangedEventArgs)
         Me.AddNewNumberToValueList(e.NumberGuid, e.Number)
@@ -442,7 +442,7 @@ Partial Public Class FrmConfSetDetailsNew
         If IsEquipmentOrServicesControlLoaded Then
             EquipmentOrServicesControl1.LoadData(Guid.Empty)
         End If
-        Me.MdiContainer.Text = confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Call, 0)
+        Me.MdiContainer.Text = confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0)
     End Sub
     Private Function HandleInvalidValueEntered_PortGUID(ByVal value As String) As Boolean
         Dim newGuid As Guid = confSet.LoadPortFromDatabase(value)
@@ -465,7 +465,7 @@ Partial Public Class FrmConfSetDetailsNew
 
         'Set the device - this device may be configured or it may not exist
         Dim devGUID As Guid
-        If Not (confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.DeviceGuid) Is System.DBNull.Value) Then devGUID = CType(confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.DeviceGuid), Guid)
+        If Not (confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID) Is System.DBNull.Value) Then devGUID = CType(confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID), Guid)
         Dim confGUID As Guid
         If Not (confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.NumberPlanListingGuid) Is System.DBNull.Value) Then confGUID = CType(confSet.GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.NumberPlanListingGuid), Guid)
 
@@ -517,7 +517,7 @@ Partial Public Class FrmConfSetDetailsNew
         Dim setGUIDLastSegement As String = setGuidString.Substring(setGuidString.LastIndexOf("-") + 1).ToUpper
 
         Dim convertedDate As String = StringManip.ReplaceAll(Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.SetMain.Fields.CallNumberListingGUID.ToString).Text, String.Empty, " ", "-", ":") 'Get the directory number, remove spaces, dashes and colons
-        Dim buttonNumber As String = Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.CallNumberListingGUID.ToString).Text
+        Dim buttonNumber As String = Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID.ToString).Text
         ' The identifier is the button cell text, the directory number with spaces, dashes and
         ' colons removed, and the upper-cased last segment of the set GUID. For example, "1", "555
         ' 123-4567" and a GUID ending "-00a1b2c3d4e5" give "1-5551234567-00A1B2C3D4E5".

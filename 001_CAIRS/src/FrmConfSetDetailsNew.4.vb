@@ -22,8 +22,8 @@ Partial Public Class FrmConfSetDetailsNew
     ''' </summary>
     Private Sub confSet_SwitchTypeChanged(ByVal s As Object, ByVal e As System.EventArgs)
         If lblHuntPreLoadMessage IsNot Nothing Then
-            If (ConfigType = SetManagementDerived.ConfigurationType.MultilineHunt OrElse ConfigType = SetManagementDerived.ConfigurationType.VirtualMultilineHunt) Then
-                If (confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.NEAXClass5 OrElse confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.NECNEAXClass5) OrElse confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.Meridian Then
+            If (ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntMember) Then
+                If (confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.NEAXClass5 OrElse confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.NECNEAXClass5) OrElse confSet.SwitchType = Unique.DTO.Table.Switch.SwitchType.CS1000_M1 Then
                     ' Dispose does not clear the field, so the hunt check still runs on later
                     ' switch changes. An accepted switch clears any earlier Members error.
                     lblHuntPreLoadMessage.Dispose()
@@ -247,9 +247,9 @@ Partial Public Class FrmConfSetDetailsNew
     ''' </summary>
     Private Function SetupPanesGetConfigKey(ByVal confType As ConfigurationType) As String
         Select Case confType
-            Case ConfigurationType.configured_set
+            Case ConfigurationType.ConfiguredSet
                 Return "ConfiguredSet"
-            Case ConfigurationType.MultilineHunt, ConfigurationType.VirtualMultilineHunt
+            Case ConfigurationType.MultiLineHuntPrimary, ConfigurationType.MultiLineHuntMember
                 Return "MultilineHunt"
             Case ConfigurationType.SpeedDialGroup
                 Return "SpeedDialGroup"
@@ -320,7 +320,7 @@ Partial Public Class FrmConfSetDetailsNew
             'dont fail for missing settypes.
             If confSet.SetType IsNot Nothing Then
                 ' Reads the category from the first set type row, so that table must not be empty.
-                setCatType = confSet.SetType.Tables(confSet.SetDeviceSchema.ViewName).Rows(0)(confSet.SetDeviceSchema.Fn(SetDevice.Fields.Category, False))
+                setCatType = confSet.SetType.Tables(confSet.SetDeviceSchema.ViewName).Rows(0)(confSet.SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Category, False))
             End If
 
             Dim viewableFields As System.Collections.Generic.List(Of String) = confSet.GetDevicePropertiesPaneViewableFields()
@@ -409,7 +409,7 @@ Partial Public Class FrmConfSetDetailsNew
         buttonTable.TableName = "Configured Set Number Buttons"
         ds.Tables.Add(buttonTable)
 
-        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(SetButton.Fields.ButtonTypeId.ToString), SetButton.ButtonType) = SetButton.ButtonType.PhysicalLine Select r)
+        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType.ToString), Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select r)
             buttonTable.ImportRow(row)
         Next
 
@@ -418,7 +418,7 @@ Partial Public Class FrmConfSetDetailsNew
         intercomButtonTable.TableName = "Configured Set Intercom Buttons"
         ds.Tables.Add(intercomButtonTable)
 
-        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(SetButton.Fields.ButtonTypeId.ToString), SetButton.ButtonType) = SetButton.ButtonType.Intercom Select r)
+        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType.ToString), Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom Select r)
             intercomButtonTable.ImportRow(row)
         Next
 
@@ -427,7 +427,7 @@ Partial Public Class FrmConfSetDetailsNew
         cpuButtonTable.TableName = "Configured Set Call Pickup Buttons"
         ds.Tables.Add(cpuButtonTable)
 
-        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(SetButton.Fields.ButtonTypeId.ToString), SetButton.ButtonType) = SetButton.ButtonType.Group_CallPickup Select r)
+        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType.ToString), Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU Select r)
             cpuButtonTable.ImportRow(row)
         Next
 
@@ -437,7 +437,7 @@ Partial Public Class FrmConfSetDetailsNew
         featureButtonTable.TableName = "Configured Set Feature Buttons"
         ds.Tables.Add(featureButtonTable)
 
-        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(SetButton.Fields.ButtonTypeId.ToString), SetButton.ButtonType) = SetButton.ButtonType.Feature Select r)
+        For Each row As DataRow In (From r As DataRow In confSet.Buttons.Select() Where CType(r(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType.ToString), Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature Select r)
             featureButtonTable.ImportRow(row)
         Next
 

@@ -66,7 +66,7 @@ Partial Public Class FrmConfSetDetailsNew
         ' The same column list drives both the custom error handling and the suppression of
         ' drop-down retrieval.
         amcDetails.CustomColumnErrorCollection = confSet.GetColumnsWithCustomErrorHandling()
-        amcDetails.DontRetrieveDropDown = confSet.GetColumnsWithCustomErrorHandling()
+        amcDetails.DontRetrieveDropDown = confSet.GetColumnsWithCustomErrorHandling().Cast(Of String)().ToList()
         AddHandler amcDetails.CustomColumnErrorHandler, AddressOf HandleInvalidValueEntered
         m_frmClosingMethods.Add(New Action(
                                     Sub()
@@ -76,7 +76,7 @@ Partial Public Class FrmConfSetDetailsNew
         MdiContainer.UpdateScriptStatus()
 
 
-        DeviceCosCosNameCorCorNameSync = New CosCosNameCorCorNameSynchronization(amcDetails, confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CosNumber, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CorNumber, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CosName, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CorName, False))
+        DeviceCosCosNameCorCorNameSync = New CosCosNameCorCorNameSynchronization(amcDetails, confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ClassOfServiceGUID, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ClassOfRestrictionGUID, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.COSNameGUID, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CORNameGUID, False))
         LoadNumberDropDown(amcDetails, -1)
 
         MdiContainer.UpdateRibbon()
@@ -145,7 +145,7 @@ Partial Public Class FrmConfSetDetailsNew
         LoadEquipmentOrServicesControl()
 
         buttonProps.amcDisplay.CustomColumnErrorCollection = confSet.GetColumnsWithCustomErrorHandling()
-        buttonProps.amcDisplay.DontRetrieveDropDown = confSet.GetColumnsWithCustomErrorHandling()
+        buttonProps.amcDisplay.DontRetrieveDropDown = confSet.GetColumnsWithCustomErrorHandling().Cast(Of String)().ToList()
         AddHandler buttonProps.amcDisplay.CustomColumnErrorHandler, AddressOf HandleInvalidValueEntered
         m_frmClosingMethods.Add(New Action(
                                     Sub()
@@ -153,7 +153,7 @@ Partial Public Class FrmConfSetDetailsNew
                                     End Sub))
 
 
-        ButtonCosCosNameCorCorNameSync = New CosCosNameCorCorNameSynchronization(buttonProps.amcDisplay, confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CosNumber, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CorNumber, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CosName, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CorName, False))
+        ButtonCosCosNameCorCorNameSync = New CosCosNameCorCorNameSynchronization(buttonProps.amcDisplay, confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ClassOfServiceGUID, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ClassOfRestrictionGUID, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.COSNameGUID, False), confSet.ConfSetButtonSchema.Fn(Common.Schema.View.ConfiguredSetButton.Fields.CORNameGUID, False))
         LoadNumberDropDown(buttonProps.amcDisplay, confSet.PrimaryKey)
 
 
@@ -303,7 +303,7 @@ Partial Public Class FrmConfSetDetailsNew
             isDefault = CInt(confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.IsDefault, buttonNum, bType, btnChnl, DataRowVersion.Current)) <> 0
         Else
             buttonNum = confSet.PrimaryKey
-            bType = Unique.DTO.Table.SetTypeButton.ButtonType.ButtonsButtonType
+            bType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard
             btnChnl = 0
         End If
 
@@ -400,13 +400,13 @@ Partial Public Class FrmConfSetDetailsNew
         If DisplayMessage.Show("You have selected one row for deletion." & vbNewLine & "Choose Yes to delete the row or No to exit.", "Delete Row", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
             Dim iSpd As ISpeedDialGroup = confSet
 
-            Dim SelectedMemberGuid As Guid = CType(SpdMembers.Selected.Rows(0).Cells(iSpd.SPD.SpdMemSchema.Fn(Common.Schema.SpeedDialGroupMember.Fields.SPDGroupMemberGUID, False)).Value, Guid)
+            Dim SelectedMemberGuid As Guid = CType(SpdMembers.Selected.Rows(0).Cells(iSpd.SPD.SpdMemSchema.Fn(Common.Schema.SpeedDialGroupMember.Fields.GUID, False)).Value, Guid)
             iSpd.SPD.DeleteMember(SelectedMemberGuid)
 
         End If
     End Sub
     Private Sub UpdateNumberFormInCaption()
-        MdiContainer.Text = confSet.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.Number, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.ButtonsButtonType, 0, DataRowVersion.Current)
+        MdiContainer.Text = confSet.GetButtonValueTranslated(Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
     End Sub
 
     ''' <summary>

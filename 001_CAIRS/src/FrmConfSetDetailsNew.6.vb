@@ -21,8 +21,8 @@ Partial Public Class FrmConfSetDetailsNew
             AddHandler confSet.PortChanged, AddressOf confSet_PortChanged
             AddHandler confSet.SetTypeLoaded, AddressOf confSet_SetTypeLoaded
             If GetType(IMultilineHunt).IsAssignableFrom(confSet.GetType()) AndAlso
-                (confSet.ConfigurationType = SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-                 confSet.ConfigurationType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt) Then
+                (confSet.ConfigurationType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+                 confSet.ConfigurationType = SetManagementDerived.ConfigurationType.MultiLineHuntMember) Then
                 ' This is attached only when the set implements IMultilineHunt and is configured
                 ' as a hunt group. A hunt-capable type in any other configuration gets no member
                 ' handler.
@@ -49,8 +49,8 @@ Partial Public Class FrmConfSetDetailsNew
             RemoveHandler confSet.PortChanged, AddressOf confSet_PortChanged
             RemoveHandler confSet.SetTypeLoaded, AddressOf confSet_SetTypeLoaded
             If GetType(IMultilineHunt).IsAssignableFrom(confSet.GetType()) AndAlso
-                (confSet.ConfigurationType = SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-                 confSet.ConfigurationType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt) Then
+                (confSet.ConfigurationType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+                 confSet.ConfigurationType = SetManagementDerived.ConfigurationType.MultiLineHuntMember) Then
                 RemoveHandler DirectCast(confSet, IMultilineHunt).MLHG.Loaded, AddressOf confSetMlhg_MemberDataLoaded
             End If
             RemoveHandler confSet.DeleteScriptsLoaded, AddressOf confSet_DeleteScriptsLoaded
@@ -73,8 +73,8 @@ Partial Public Class FrmConfSetDetailsNew
         Select Case _switchType
             Case Unique.DTO.Table.Switch.SwitchType.SL100
 
-                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt Then
+                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember Then
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetSL100MultilineHunt)(confSet)
                 Else
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetSL100)(confSet)
@@ -82,8 +82,8 @@ Partial Public Class FrmConfSetDetailsNew
 
 
             Case Unique.DTO.Table.Switch.SwitchType.CS2100
-                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt Then
+                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember Then
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetCS2100MultilineHunt)(confSet)
                 Else
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetCS2100)(confSet)
@@ -91,11 +91,11 @@ Partial Public Class FrmConfSetDetailsNew
 
             Case Unique.DTO.Table.Switch.SwitchType.AVAYA
                 buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetAvaya)(confSet)
-            Case Unique.DTO.Table.Switch.SwitchType.CS1000M
+            Case Unique.DTO.Table.Switch.SwitchType.CS1000_M1
                 buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetCS1000)(confSet)
             Case Unique.DTO.Table.Switch.SwitchType.EWSD
-                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt OrElse
-                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultilineHunt Then
+                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember OrElse
+                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetEWSDMultiLineHunt)(confSet)
                 ElseIf ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup Then
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetEWSDSpeedDialGroup)(confSet)
@@ -103,13 +103,13 @@ Partial Public Class FrmConfSetDetailsNew
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetEWSD)(confSet)
                 End If
             Case Unique.DTO.Table.Switch.SwitchType.HIPATH
-                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt OrElse
-                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultilineHunt Then
+                If ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember OrElse
+                    ConfigType = Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetHiPathMultiLineHunt)(confSet)
                 Else
                     buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetHiPath)(confSet)
                 End If
-            Case Unique.DTO.Table.Switch.SwitchType.S5ESS
+            Case Unique.DTO.Table.Switch.SwitchType.Lucent_5ESS
                 buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSet5ESS)(confSet)
             Case Else
                 buildSet = ConfiguredSetDevice.ConvertToConfigurdSet(Of ConfiguredSetDevice)(confSet)
@@ -305,8 +305,8 @@ Partial Public Class FrmConfSetDetailsNew
         SetupPanes()
         ' Hunt and speed dial panes are hidden for other configuration types, and OnFormClosing
         ' shows them again.
-        If Not (ConfigType = SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-            ConfigType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt) Then
+        If Not (ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+            ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntMember) Then
             HideHuntPane()
         End If
         If Not ConfigType = SetManagementDerived.ConfigurationType.SpeedDialGroup Then
@@ -317,8 +317,8 @@ Partial Public Class FrmConfSetDetailsNew
         Try
             Select Case _switchType
                 Case Unique.DTO.Table.Switch.SwitchType.SL100
-                    If ConfigType = SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-                    ConfigType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt Then
+                    If ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+                    ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntMember Then
                         confSet = New ConfiguredSetSL100MultilineHunt(detailRecordGuid, ConfigType)
                         ' Only the SL100 and CS2100 hunt sets attach the member handler here. The
                         ' EWSD and HiPath hunt sets do not.
@@ -334,12 +334,12 @@ Partial Public Class FrmConfSetDetailsNew
                     Else
                         ' Non-hunt SL100 sets are always built as Standard, even when ConfigType
                         ' is SpeedDialGroup; the CS2100 branch below does the same.
-                        confSet = New ConfiguredSetSL100(detailRecordGuid, SetManagementDerived.ConfigurationType.Standard)
+                        confSet = New ConfiguredSetSL100(detailRecordGuid, SetManagementDerived.ConfigurationType.ConfiguredSet)
                     End If
 
                 Case Unique.DTO.Table.Switch.SwitchType.CS2100
-                    If ConfigType = SetManagementDerived.ConfigurationType.MultilineHunt OrElse
-                    ConfigType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt Then
+                    If ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary OrElse
+                    ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntMember Then
                         confSet = New ConfiguredSetCS2100MultilineHunt(detailRecordGuid, ConfigType)
                         AddHandler DirectCast(confSet, IMultilineHunt).MLHG.Loaded, AddressOf confSetMlhg_MemberDataLoaded
                         m_frmClosingMethods.Add(Sub()
@@ -348,15 +348,15 @@ Partial Public Class FrmConfSetDetailsNew
                                                     End If
                                                 End Sub)
                     Else
-                        confSet = New ConfiguredSetCS2100(detailRecordGuid, SetManagementDerived.ConfigurationType.Standard)
+                        confSet = New ConfiguredSetCS2100(detailRecordGuid, SetManagementDerived.ConfigurationType.ConfiguredSet)
                     End If
                 Case Unique.DTO.Table.Switch.SwitchType.AVAYA
                     confSet = New ConfiguredSetAvaya(detailRecordGuid)
-                Case Unique.DTO.Table.Switch.SwitchType.CS1000M
+                Case Unique.DTO.Table.Switch.SwitchType.CS1000_M1
                     confSet = New ConfiguredSetCS1000(detailRecordGuid)
                 Case Unique.DTO.Table.Switch.SwitchType.EWSD
-                    If ConfigType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt OrElse
-                        ConfigType = SetManagementDerived.ConfigurationType.MultilineHunt Then
+                    If ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntMember OrElse
+                        ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                         confSet = New ConfiguredSetEWSDMultiLineHunt(detailRecordGuid, ConfigType)
                     ElseIf ConfigType = SetManagementDerived.ConfigurationType.SpeedDialGroup Then
                         confSet = New ConfiguredSetEWSDSpeedDialGroup(detailRecordGuid)
@@ -364,17 +364,17 @@ Partial Public Class FrmConfSetDetailsNew
                         confSet = New ConfiguredSetEWSD(detailRecordGuid)
                     End If
                 Case Unique.DTO.Table.Switch.SwitchType.HIPATH
-                    If ConfigType = SetManagementDerived.ConfigurationType.ConfigurableMuliLineHunt OrElse
-                        ConfigType = SetManagementDerived.ConfigurationType.MultilineHunt Then
+                    If ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntMember OrElse
+                        ConfigType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                         confSet = New ConfiguredSetHiPathMultiLineHunt(detailRecordGuid)
                     Else
                         confSet = New ConfiguredSetHiPath(detailRecordGuid)
                     End If
-                Case Unique.DTO.Table.Switch.SwitchType.S5ESS
+                Case Unique.DTO.Table.Switch.SwitchType.Lucent_5ESS
                     confSet = New ConfiguredSet5ESS(detailRecordGuid)
                 Case Else
                     ' Unrecognised switch types load as a plain device with SwitchType.None.
-                    confSet = New ConfiguredSetDevice(detailRecordGuid, Unique.DTO.Table.Switch.SwitchType.None, SetManagementDerived.ConfigurationType.Standard)
+                    confSet = New ConfiguredSetDevice(detailRecordGuid, Unique.DTO.Table.Switch.SwitchType.Unknown, SetManagementDerived.ConfigurationType.ConfiguredSet)
 
             End Select
             AddHandler confSet.DeviceLoaded, AddressOf confSet_DeviceLoaded

@@ -63,6 +63,15 @@ Partial Public Class FrmGenericEditDetails
         End Get
     End Property
 
+    ''' <summary>
+    ''' Shows text in the status panel of key on the window that hosts this details form (the key
+    ''' is also the panel's tool tip); nothing happens while the form is not hosted in one.
+    ''' </summary>
+    Public Sub UpdateStatusPanelText(ByVal key As String, ByVal text As String)
+        Dim main As FrmGenericEditMain = ParentEditForm
+        If main IsNot Nothing Then main.StatusUpdateKey(key, text, key)
+    End Sub
+
 #Region "Constructors"
     ''' <summary>
     ''' The action keys are set before InitializeComponent, and the amc is created after it so it

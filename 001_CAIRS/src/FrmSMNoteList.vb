@@ -21,7 +21,7 @@ Public Class FrmSMNoteList
 
         ' Row numbers below 1 are treated as no selection.
         If SelectedRowNumberInGrid < 1 Then
-            Unique.Utilities.DisplayMessage.Show("Please select a record to edit.",
+            DisplayMessage.Show("Please select a record to edit.",
                                               Application.ProductName,
                                               MessageBoxButtons.OK,
                                               MessageBoxIcon.Information)
@@ -132,9 +132,9 @@ Public Class FrmSMNoteList
     Public Event AsyncLoadCompletedEvent(sender As Object, p_modelState As ModelState)
     Private Sub AsyncLoadCompleted(sender As Object, p_modelState As ModelState)
         If p_modelState.Exception IsNot Nothing Then
-            GridControl1.Exception = p_modelState.Exception
+            GridControl1.LoadException = p_modelState.Exception
         Else
-            GridControl1.Exception = Nothing
+            GridControl1.LoadException = Nothing
 
             LoadList_BeforeBindToGrid()
 

@@ -293,11 +293,11 @@ Partial Public Class FrmSetManagementNew
 
     ' Checks for an empty GUID before the typed read, so a button with no number gets a message
     ' instead of a lookup on an empty GUID.
-    If GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)) Then
+    If GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, buttonNumber, buttonType, buttonChannel)) Then
       DisplayMessage.ShowMessage(Me, "Could not locate the number assigned to this button", "Could not find", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Asterisk) : Return
     End If
 
-    dirNumberGuid = confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)
+    dirNumberGuid = confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, buttonNumber, buttonType, buttonChannel)
 
     For Each form As Form In Me.MdiChildren
       If TypeOf form Is FrmGenericListDetails Then
@@ -369,9 +369,9 @@ Partial Public Class FrmSetManagementNew
         Dim schema As New Unique.CAIRS.Common.Schema.View.ConfiguredSetButton()
 
         For Each dr As DataRow In confSet.Buttons.Rows
-          Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonType)), 0), Unique.DTO.Table.SetTypeButton.ButtonType)
-          Dim row As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumber)), 0)
-          Dim channel As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Channel)), 0)
+          Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Type)), 0), Unique.DTO.Table.SetTypeButton.ButtonType)
+          Dim row As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number)), 0)
+          Dim channel As Integer = ConvHelper.TryInteger(dr.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel)), 0)
           ' Builds a number appearance from the row; the GUIDs are left empty because only the
           ' number, type and channel are read afterwards.
           btnAppearance = New ButtonAppearance(ButtonAppearance.AppearanceType.Number, row, 0, Guid.Empty, Guid.Empty, buttonType, channel)
@@ -396,7 +396,7 @@ Partial Public Class FrmSetManagementNew
 
   Private Function GetExtensionForButtonAppearance(ByVal confSet As ConfiguredSetDevice, ByVal ba As ButtonAppearance) As String
     confSet.GetNumberButton(ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
-    Return confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberTranslated, ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
+    Return confSet.GetButtonValueTranslated(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
 
   End Function
 
@@ -477,7 +477,7 @@ Partial Public Class FrmSetManagementNew
       Dim confSet As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
       _scriptHistory = New FrmRequestSchedule
       _scriptHistory.MdiParent = Me
-      Dim success As Boolean = _scriptHistory.LoadData(confSet.GetDeviceValue(Of Guid)(ConfiguredSetDevice.Fields.SetGuid))
+      Dim success As Boolean = _scriptHistory.LoadData(confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID))
       If success = False Then
         _scriptHistory.Dispose()
         _scriptHistory = Nothing
@@ -500,10 +500,10 @@ Partial Public Class FrmSetManagementNew
     Dim buttonChannel As Integer = btnAppearance.ButtonChannel
     confSet.GetNumberButton(buttonNumber, buttonType, buttonChannel)
     Dim listingGuid As Guid = _
-      confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberListingGUID, buttonNumber, buttonType, buttonChannel)
-    If _listings.ContainsKey(confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberListingGUID, buttonNumber, buttonType, buttonChannel)) = False Then
+      confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, buttonNumber, buttonType, buttonChannel)
+    If _listings.ContainsKey(confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, buttonNumber, buttonType, buttonChannel)) = False Then
       Dim dirGuid As Guid = _
-        confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ButtonNumberGUID, buttonNumber, buttonType, buttonChannel)
+        confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID, buttonNumber, buttonType, buttonChannel)
 
       Dim newForm As New FrmDirectoryLineListings
       newForm.MdiParent = Me
@@ -525,7 +525,7 @@ Partial Public Class FrmSetManagementNew
     End If
 
     Dim confSet As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
-    Dim setGuid As Guid = confSet.GetDeviceValue(Of Guid)(ConfiguredSetDevice.Fields.SetGuid)
+    Dim setGuid As Guid = confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID)
     If _frmNoteList Is Nothing Then
       _frmNoteList = New FrmSMNoteList(setGuid)
       _frmNoteList.MdiParent = Me
@@ -585,9 +585,9 @@ Partial Public Class FrmSetManagementNew
       m_dataSync.MdiParent = Me
       m_dataSync.stbFormStatus.Text = "Please select a single set sync only"
       If m_dataSync.LoadList(stateItems) = False Then
-        m_dataSync.GridControl1.Exception = New Exception("Failed to load data.  You do not have a single set sync project setup in the Data Sync Center.")
+        m_dataSync.GridControl1.LoadException = New Exception("Failed to load data.  You do not have a single set sync project setup in the Data Sync Center.")
       ElseIf m_dataSync.TreeController.RootRowsCollection.Count = 0 Then
-        m_dataSync.GridControl1.Exception = New Exception("You do not have a single set sync project setup in the Data Sync Center.")
+        m_dataSync.GridControl1.LoadException = New Exception("You do not have a single set sync project setup in the Data Sync Center.")
       End If
     End If
     m_dataSync.Show()
@@ -602,8 +602,8 @@ Partial Public Class FrmSetManagementNew
     ' tables at all goes on to the dialog.
     If scriptTable Is Nothing OrElse (scriptTable.Tables.Count > 0 AndAlso scriptTable.Tables(0).Rows.Count = 0) Then DisplayMessage.Show("No scripts to send to the switch", "No Work", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
 
-    Dim setguid As Guid = confSet.GetDeviceValue(Of Guid)(ConfiguredSetDevice.Fields.SetGuid)
-    Dim switchGuid As Guid = confSet.GetDeviceValue(Of Guid)(ConfiguredSetDevice.Fields.SwitchGuid)
+    Dim setguid As Guid = confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID)
+    Dim switchGuid As Guid = confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID)
     Dim requestModelState As New ModelState("SwitchRequest.UPDATE.SENDSETTOSWITCH")
     Dim scriptModelState As New ModelState("SwitchRequest.UPDATE.SENDSETTOSWITCH")
 
@@ -800,6 +800,19 @@ Partial Public Class FrmSetManagementNew
   End Sub
 #End Region
 #Region "Conversions"
+  ''' <summary>
+  ''' Turns the shown set into a set of the given configuration (multiline hunt group, member or a
+  ''' plain configured set): the details form takes the new type and rebuilds its set for it
+  ''' (ChangeConfiguredSet, which picks the set class for the switch type and configuration).
+  ''' </summary>
+  Private Sub ConvertTo(ByVal configurationType As SetManagementDerived.ConfigurationType)
+    Dim details As FrmConfSetDetailsNew = GetFormDetails_ConfSetNew
+    If details Is Nothing Then Return
+    _configurationType = configurationType
+    details.ConfigType = configurationType
+    details.ChangeConfiguredSet()
+  End Sub
+
   Private Sub ConvertToMultilineHuntGroup()
     ConvertTo(SetManagementDerived.ConfigurationType.MultiLineHuntPrimary)
   End Sub
@@ -919,7 +932,7 @@ Partial Public Class FrmSetManagementNew
 
     Dim dvNewPosition As New DataView(sdGroup.SPD.Members.Tables(sdGroup.SPD.SpdMemSchema.TableName))
     ' Example filter: SpdMemGuid='3f2b…-…', which matches exactly the new member.
-    dvNewPosition.RowFilter = String.Concat(Unique.CAIRS.Common.Schema.SpeedDialGroupMember.Fields.SpdMemGuid.ToString, "='", newPositionGuid.ToString, "'")
+    dvNewPosition.RowFilter = String.Concat(Unique.CAIRS.Common.Schema.SpeedDialGroupMember.Fields.GUID.ToString, "='", newPositionGuid.ToString, "'")
 
     Dim frmMemNum As FrmSpeedDialMemberAdd = New FrmSpeedDialMemberAdd(sdGroup.SPD.Members, _
                                                                        dvNewPosition, sdGroup.SPD.GetHighestPosition)
@@ -936,7 +949,7 @@ Partial Public Class FrmSetManagementNew
     If frm.SpdMembers.Selected.Rows.Count > 0 Then
       Dim sdGroup As ISpeedDialGroup = DirectCast(frm.confSet, ISpeedDialGroup)
       ' Only the first selected row is deleted, even when several rows are selected.
-      Dim memberGuid As Guid = DirectCast(frm.SpdMembers.Selected.Rows(0).Cells(sdGroup.SPD.SpdMemSchema.Fn(Unique.CAIRS.Common.Schema.SpeedDialGroupMember.Fields.SpdMemGuid, False)).Value, Guid)
+      Dim memberGuid As Guid = DirectCast(frm.SpdMembers.Selected.Rows(0).Cells(sdGroup.SPD.SpdMemSchema.Fn(Unique.CAIRS.Common.Schema.SpeedDialGroupMember.Fields.GUID, False)).Value, Guid)
 
       sdGroup.SPD.DeleteMember(memberGuid)
 

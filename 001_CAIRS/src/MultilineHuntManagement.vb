@@ -55,17 +55,17 @@ Public Class MultilineHuntManagement
         'If this set is a multiline hunt group management set then we have to change the table
         If Me.ConvertedFromStandard AndAlso delete Then
             'we are removing multiline management info
-            If btnNumber = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Phone Then
+            If btnNumber = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                 'we are deleting the multiline pilot
-                Return SetMain.TableName
+                Return SetMain.TblName
             Else
-                Return SetButton.TableName
+                Return SetButton.TblName
             End If
         Else
-            If btnNumber = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Phone Then
-                Return SwitchHuntGroupMember.TableName
+            If btnNumber = confSet.PrimaryKey AndAlso btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
+                Return SwitchHuntGroupMember.TblName
             Else
-                Return SetButton.TableName
+                Return SetButton.TblName
             End If
         End If
     End Function
@@ -76,25 +76,25 @@ Public Class MultilineHuntManagement
     Private Sub pilotMember_ColumnChanged(ByVal s As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
         Dim colName As String = e.Column.ColumnName
         Dim tbl As String = e.Row.Table.TableName
-        If e.Column.ColumnName = SwitchHuntGroup.Fields.Name.ToString Then
-            colName = SwitchHuntGroupMember.Fields.Name.ToString
-            tbl = SwitchHuntGroupMember.TableName
+        If e.Column.ColumnName = SwitchHuntGroup.Fields.Hunt_Group_Name.ToString Then
+            colName = SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString
+            tbl = SwitchHuntGroupMember.TblName
         End If
-        confSet.SetScriptFieldToValue(tbl, colName, e.ProposedValue, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+        confSet.SetScriptFieldToValue(tbl, colName, e.ProposedValue, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
     End Sub
     Private Sub mlhgPrimaryLoaded(ByVal s As Object, ByVal e As Unique.Utilities.ModelState)
         ' Balances the increment made when the pilot request was started in mlhgMemberLoaded.
         Me.confSet.UpdateAsyncProcessesRunning(-1)
         Me.PilotMs = e
         Me.PilotData = e.GetValueFromHash(Of DataSet)("DataSet")
-        AddHandler Me.PilotData.Tables(SwitchHuntGroup.TableName).ColumnChanged, AddressOf pilotMember_ColumnChanged
+        AddHandler Me.PilotData.Tables(SwitchHuntGroup.TblName).ColumnChanged, AddressOf pilotMember_ColumnChanged
         ' Fills ModelState and Data only if they are still empty, so values already set from the
         ' member load are kept.
         If Me.ModelState Is Nothing Then Me.ModelState = e
         If Me.Data Is Nothing Then Me.Data = e.GetValueFromHash(Of DataSet)("DataSet")
         ' Pilot sets raise Loaded here, once pilot data exists. Member sets raise it in
         ' mlhgMemberLoaded.
-        If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+        If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
             RaiseEvent Loaded(s, EventArgs.Empty)
             If Me._isNew Then
                 Dim shgg As New SwitchHuntGroup
@@ -104,9 +104,9 @@ Public Class MultilineHuntManagement
                 mdr(shggm.Fn(SwitchHuntGroupMember.Fields.GUID, False)) = System.Guid.NewGuid
                 ' The member's Name column holds the hunt group GUID, not a text name.
                 ' mlhgMemberLoaded reads it back as the GUID to select.
-                mdr(shggm.Fn(SwitchHuntGroupMember.Fields.Name, False)) = hgr(shgg.Fn(SwitchHuntGroup.Fields.GUID, False))
+                mdr(shggm.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = hgr(shgg.Fn(SwitchHuntGroup.Fields.GUID, False))
                 mdr(shggm.Fn(SwitchHuntGroupMember.Fields.Position, False)) = -1
-                mdr(shggm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGuid, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, 0, DataRowVersion.Current)
+                mdr(shggm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
                 Me.MemberData.Tables(shggm.TableName).Rows.Add(mdr)
                 ' Assigned only after Rows.Add. member_ColumnChanged ignores detached rows, so
                 ' this second assignment raises ColumnChanged on the attached row and pushes the
@@ -127,29 +127,29 @@ Public Class MultilineHuntManagement
     Private Property MemberMs As ModelState
     Private Sub NextPositionCompleted(ByVal s As Object, ByVal e As ModelState)
         Me.confSet.UpdateAsyncProcessesRunning(-1)
-        Dim drw As DataRow = Me.MemberData.Tables(SwitchHuntGroupMember.TableName).Rows(0)
+        Dim drw As DataRow = Me.MemberData.Tables(SwitchHuntGroupMember.TblName).Rows(0)
         Dim nextPos As Integer = e.HashTable("SwitchHuntMemberNextPosition")
         ' member_ColumnChanged returns on non-Name columns for member sets, so the script is
         ' updated explicitly below.
         drw(SwitchHuntGroupMember.Fields.Position.ToString) = nextPos
-        confSet.SetScriptFieldToValue(SwitchHuntGroupMember.TableName, SwitchHuntGroupMember.Fields.Position.ToString, nextPos, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+        confSet.SetScriptFieldToValue(SwitchHuntGroupMember.TblName, SwitchHuntGroupMember.Fields.Position.ToString, nextPos, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
     End Sub
 
     Private Sub HuntGroupLoaded(ByVal s As Object, ByVal e As Unique.Utilities.ModelState)
         Me.confSet.UpdateAsyncProcessesRunning(-1)
         Me.PilotData = e.GetValueFromHash(Of DataSet)("DataSet")
         Me.PilotMs = e
-        Dim drw As DataRow = Me.PilotData.Tables(SwitchHuntGroup.TableName).Rows(0)
+        Dim drw As DataRow = Me.PilotData.Tables(SwitchHuntGroup.TblName).Rows(0)
         ' Copies the description and forward-no-answer settings of the selected hunt group into
         ' the script.
-        confSet.SetScriptFieldToValue(SwitchHuntGroup.TableName, SwitchHuntGroup.Fields.Description.ToString, drw(SwitchHuntGroup.Fields.Description.ToString), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
-        confSet.SetScriptFieldToValue(SwitchHuntGroup.TableName, SwitchHuntGroup.Fields.ForwardNoAnswerPilot.ToString, drw(SwitchHuntGroup.Fields.ForwardNoAnswerPilot.ToString), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
-        confSet.SetScriptFieldToValue(SwitchHuntGroup.TableName, SwitchHuntGroup.Fields.ForwardNoAnswerDelay.ToString, drw(SwitchHuntGroup.Fields.ForwardNoAnswerDelay.ToString), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+        confSet.SetScriptFieldToValue(SwitchHuntGroup.TblName, SwitchHuntGroup.Fields.Description.ToString, drw(SwitchHuntGroup.Fields.Description.ToString), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+        confSet.SetScriptFieldToValue(SwitchHuntGroup.TblName, SwitchHuntGroup.Fields.ForwardNoAnswerPilot.ToString, drw(SwitchHuntGroup.Fields.ForwardNoAnswerPilot.ToString), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+        confSet.SetScriptFieldToValue(SwitchHuntGroup.TblName, SwitchHuntGroup.Fields.ForwardNoAnswerDelay.ToString, drw(SwitchHuntGroup.Fields.ForwardNoAnswerDelay.ToString), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
     End Sub
     Private Sub member_ColumnChanged(ByVal s As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
         ' For member sets only a change of hunt group (Name) is mirrored. For pilot sets every
         ' column change goes to the script.
-        If e.Column.ColumnName <> SwitchHuntGroupMember.Fields.Name.ToString AndAlso confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupMember Then Return
+        If e.Column.ColumnName <> SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString AndAlso confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember Then Return
         ' Rows not yet added to a table are ignored, so values set before Rows.Add never reach the
         ' script.
         If e.Row.RowState = DataRowState.Detached Then Return
@@ -158,17 +158,17 @@ Public Class MultilineHuntManagement
         Dim index As New SwitchArgumentIndex(Me.MemberData)
         ' ColumnChanged fires after the value is stored, so the current version of row 0 already
         ' holds the new value.
-        confSet.SetScriptFieldToValue(SwitchHuntGroupMember.TableName, e.Column.ColumnName, index.GetValue(SwitchHuntGroupMember.TableName, e.Column.ColumnName, 0, DataRowVersion.Current), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+        confSet.SetScriptFieldToValue(SwitchHuntGroupMember.TblName, e.Column.ColumnName, index.GetValue(SwitchHuntGroupMember.TblName, e.Column.ColumnName, 0, DataRowVersion.Current), Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
 
-        If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupMember Then
+        If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember Then
             Dim dr As DataRow = Me.MemberData.Tables(sw.TableName).Rows(0)
             ' A null or empty hunt group resets the position to 0 and clears the description, both
             ' in the row and in the script.
             If e.ProposedValue Is DBNull.Value OrElse CType(e.ProposedValue, System.Guid) = System.Guid.Empty Then
                 'We are setting the position to 0 since the hunt group was changed, or removed.
                 dr(sw.Fn(SwitchHuntGroupMember.Fields.Position, False)) = 0
-                confSet.SetScriptFieldToValue(SwitchHuntGroupMember.TableName, SwitchHuntGroupMember.Fields.Position.ToString, 0, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
-                confSet.SetScriptFieldToValue(SwitchHuntGroup.TableName, SwitchHuntGroup.Fields.Description.ToString, String.Empty, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+                confSet.SetScriptFieldToValue(SwitchHuntGroupMember.TblName, SwitchHuntGroupMember.Fields.Position.ToString, 0, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
+                confSet.SetScriptFieldToValue(SwitchHuntGroup.TblName, SwitchHuntGroup.Fields.Description.ToString, String.Empty, Nothing, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, False, False, False, "", SwitchScriptTableAssoc.DataRowState.Unchanged, True, Nothing)
             ElseIf Not IsGuidValueEmpty(e.ProposedValue) Then
                 ' A chosen hunt group starts two requests: next position and hunt group details.
                 ' Each raises the running count by one, and NextPositionCompleted and
@@ -192,14 +192,14 @@ Public Class MultilineHuntManagement
         Me.MemberData = e.GetValueFromHash(Of DataSet)("DataSet")
 
         'this is a hunt group member the set should have a hunt group member associated with it because we found its full info on the first screen
-        If Not _isNew AndAlso Me.MemberData.Tables(SwitchHuntGroupMember.TableName).Rows.Count = 0 Then
+        If Not _isNew AndAlso Me.MemberData.Tables(SwitchHuntGroupMember.TblName).Rows.Count = 0 Then
             DisplayMessage.Show("No member information could be found for this Multiline Hunt Group Member. Verify this record has been completely synced successfully using both the configured set and hunt group syncs.")
             ModelState = MemberMs
             Me.Data = MemberData
             Return
         End If
         ' Attached only after the row check, so an empty member table gets no handler.
-        AddHandler Me.MemberData.Tables(SwitchHuntGroupMember.TableName).ColumnChanged, AddressOf member_ColumnChanged
+        AddHandler Me.MemberData.Tables(SwitchHuntGroupMember.TblName).ColumnChanged, AddressOf member_ColumnChanged
 
         Dim sm As New SetMain
         ' Adds a one-row SetMain table when the member data lacks one. AcceptChanges runs before
@@ -221,7 +221,7 @@ Public Class MultilineHuntManagement
         Else
             ms = New ModelState("HuntGroup.SELECT")
             ' The member's Name column is the hunt group GUID.
-            ms.HashTable("GUID") = Me.MemberData.Tables(SwitchHuntGroupMember.TableName).Rows(0)(SwitchHuntGroupMember.Fields.Name.ToString)
+            ms.HashTable("GUID") = Me.MemberData.Tables(SwitchHuntGroupMember.TblName).Rows(0)(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString)
         End If
         ms.SecurityActionKey = "SetManagement.SELECT"
 
@@ -230,7 +230,7 @@ Public Class MultilineHuntManagement
         WinController.TransferControlAsync(ms, AddressOf mlhgPrimaryLoaded)
         Me.confSet.UpdateAsyncProcessesRunning(1)
 
-        If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupMember Then
+        If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember Then
             ModelState = e
             RaiseEvent Loaded(s, EventArgs.Empty)
         End If
@@ -244,7 +244,7 @@ Public Class MultilineHuntManagement
     ''' </summary>
     Public Function CanSave() As Boolean
         If Me.MemberData Is Nothing Then Return True
-        If Me.MemberData.Tables(SwitchHuntGroupMember.TableName).Rows.Count = 0 Then Return False
+        If Me.MemberData.Tables(SwitchHuntGroupMember.TblName).Rows.Count = 0 Then Return False
         Return True
     End Function
     Public Sub Save()
@@ -255,7 +255,7 @@ Public Class MultilineHuntManagement
             _isNew = True
         Else
             Dim shgm As New SwitchHuntGroupMember
-            If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+            If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                 Dim shg As New SwitchHuntGroup
                 Dim shgr As DataRow = PilotData.Tables(shg.TableName).Rows(0)
                 ' Switch and pilot button GUIDs are copied from the set only when they differ, so
@@ -263,23 +263,23 @@ Public Class MultilineHuntManagement
                 If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgr(shg.Fn(SwitchHuntGroup.Fields.SwitchGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGuid, DataRowVersion.Current)) Then
                     shgr(shg.Fn(SwitchHuntGroup.Fields.SwitchGUID, False)) = Me.confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGuid, DataRowVersion.Current)
                 End If
-                If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgr(shg.Fn(SwitchHuntGroup.Fields.pilotButtonGuid, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGuid, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, 0, DataRowVersion.Current)) Then
-                    shgr(shg.Fn(SwitchHuntGroup.Fields.pilotButtonGuid, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGuid, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, 0, DataRowVersion.Current)
+                If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgr(shg.Fn(SwitchHuntGroup.Fields.Pilot_Member, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
+                    shgr(shg.Fn(SwitchHuntGroup.Fields.Pilot_Member, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
                 End If
             End If
             Dim shgmr As DataRow = Me.MemberData.Tables(shgm.TableName).Rows(0)
-            If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGuid, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, 0, DataRowVersion.Current)) Then
-                shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGuid, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, 0, DataRowVersion.Current)
+            If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
+                shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
             End If
             If Me._isNew Then
-                If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+                If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                     Me.PilotMs.ActionKey = "HuntGroup.INSERT"
                     Me.PilotMs.SecurityActionKey = "SetManagement.INSERT"
                 End If
                 Me.MemberMs.ActionKey = "HuntGroupMember.INSERT"
                 Me.MemberMs.SecurityActionKey = "SetManagement.INSERT"
             Else
-                If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+                If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                     Me.PilotMs.ActionKey = "HuntGroup.UPDATE"
                     Me.PilotMs.SecurityActionKey = "SetManagement.UPDATE"
                 End If
@@ -287,7 +287,7 @@ Public Class MultilineHuntManagement
                 Me.MemberMs.SecurityActionKey = "SetManagement.UPDATE"
             End If
             ' The pilot hunt group is sent before its member row. Delete uses the opposite order.
-            If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+            If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                 WinController.TransferControl(Me.PilotMs)
             End If
             WinController.TransferControl(Me.MemberMs)
@@ -301,26 +301,26 @@ Public Class MultilineHuntManagement
     Public Function Delete() As Boolean
 
         If Me.MemberData Is Nothing Then Return True
-        If Me.MemberData.Tables(SwitchHuntGroupMember.TableName).Rows.Count = 0 Then
+        If Me.MemberData.Tables(SwitchHuntGroupMember.TblName).Rows.Count = 0 Then
             DisplayMessage.Show("Unable to delete this multiline hunt group it is missing information")
             Return False
         End If
         ' Only records of an already stored set are deleted. A new set is refused.
         If Not Me.confSet.IsNew Then
             'Describe the deletion of the hunt group.
-            If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+            If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                 Me.PilotMs.ActionKey = "HuntGroup.DELETE"
                 Me.PilotMs.SecurityActionKey = "SetManagement.DELETE"
-                Me.PilotMs.HashTable.Item("GUID") = Me.PilotData.Tables(SwitchHuntGroup.TableName).Rows(0)("GUID")
+                Me.PilotMs.HashTable.Item("GUID") = Me.PilotData.Tables(SwitchHuntGroup.TblName).Rows(0)("GUID")
             End If
 
             'Describe the deletion of the hunt group member.
             Me.MemberMs.ActionKey = "HuntGroupMember.DELETE"
             Me.MemberMs.SecurityActionKey = "SetManagement.DELETE"
-            Me.MemberMs.HashTable.Item("GUID") = MemberData.Tables(SwitchHuntGroupMember.TableName).Rows(0)("GUID")
+            Me.MemberMs.HashTable.Item("GUID") = MemberData.Tables(SwitchHuntGroupMember.TblName).Rows(0)("GUID")
             ' The member row is deleted before the pilot hunt group.
             WinController.TransferControl(Me.MemberMs)
-            If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot Then
+            If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                 WinController.TransferControl(Me.PilotMs)
             End If
         Else
@@ -339,7 +339,7 @@ Public Class MultilineHuntManagement
         Else
             ms = New ModelState("HuntGroupMember.SELECT.ByNumber")
             ' Existing members are looked up by the set button GUID of the pilot phone button.
-            ms.HashTable("GUID") = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGuid, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Phone, 0, DataRowVersion.Current)
+            ms.HashTable("GUID") = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
         End If
         ms.SecurityActionKey = "SetManagement.SELECT"
 
@@ -353,7 +353,7 @@ Public Class MultilineHuntManagement
                 For Each dt As DataTable In Me.Data.Tables
                     ' Pending changes on drop-down and SetMain tables are accepted here, so they
                     ' never count as edits. Reading this property discards them.
-                    If dt.TableName.Contains("DropDown_") OrElse dt.TableName = SetMain.TableName Then
+                    If dt.TableName.Contains("DropDown_") OrElse dt.TableName = SetMain.TblName Then
                         dt.AcceptChanges()
                     End If
                 Next
@@ -374,8 +374,8 @@ Public Class MultilineHuntManagement
             ' being enumerated.
             Dim qry = From scpt As DataRow In Me.confSet.Scripts.Tables(si.TableName).Select()
                       Where scpt.RowState <> DataRowState.Deleted AndAlso _
-                            (Convert.ToString(scpt(si.Fn(SwitchScriptMain.Fields.Table, False))) = SetMain.TableName OrElse _
-                             Convert.ToString(scpt(si.Fn(SwitchScriptMain.Fields.Table, False))) = DirectoryLine.TableName) AndAlso _
+                            (Convert.ToString(scpt(si.Fn(SwitchScriptMain.Fields.Table, False))) = SetMain.TblName OrElse _
+                             Convert.ToString(scpt(si.Fn(SwitchScriptMain.Fields.Table, False))) = DirectoryLine.TblName) AndAlso _
                              CInt(scpt(si.Fn(SwitchScriptMain.Fields.ButtonNumber, False))) = 0
 
             If qry.Count > 0 Then
@@ -431,9 +431,9 @@ Public Class MultilineHuntManagement
     Private _convertedFromStandard As Boolean
     Public Function GetErrors(ByVal errs As ConfiguredSetDevice.HasErrorInfo) As Boolean
         Dim dt As DataTable
-        If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupMember AndAlso Me.MemberData IsNot Nothing Then
+        If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember AndAlso Me.MemberData IsNot Nothing Then
             dt = Me.MemberData.Tables(0)
-        ElseIf Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultilineHuntGroupPilot AndAlso Me.PilotData IsNot Nothing Then
+        ElseIf Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary AndAlso Me.PilotData IsNot Nothing Then
             dt = Me.PilotData.Tables(0)
         Else
             Return False
@@ -444,7 +444,7 @@ Public Class MultilineHuntManagement
         For Each col As DataColumn In dt.Columns
             ' These GUIDs are filled from the set during Save, so they are not checked as
             ' required.
-            If col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.pilotButtonGuid.ToString OrElse _
+            If col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString OrElse _
                   col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.SwitchGUID.ToString OrElse _
                   col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SetButtonGUID.ToString Then Continue For
             Dim haveError As Boolean = False
@@ -495,10 +495,10 @@ Public Class MultilineHuntManagement
             If disposing Then
                 _loaded = Nothing
                 If Me.PilotData IsNot Nothing Then
-                    RemoveHandler Me.PilotData.Tables(SwitchHuntGroup.TableName).ColumnChanged, AddressOf pilotMember_ColumnChanged
+                    RemoveHandler Me.PilotData.Tables(SwitchHuntGroup.TblName).ColumnChanged, AddressOf pilotMember_ColumnChanged
                 End If
                 If Me.MemberData IsNot Nothing Then
-                    RemoveHandler Me.MemberData.Tables(SwitchHuntGroupMember.TableName).ColumnChanged, AddressOf member_ColumnChanged
+                    RemoveHandler Me.MemberData.Tables(SwitchHuntGroupMember.TblName).ColumnChanged, AddressOf member_ColumnChanged
                 End If
             End If
         End If

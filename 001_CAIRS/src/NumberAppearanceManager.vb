@@ -36,7 +36,7 @@ Public Class NumberAppearanceManager
     ''' </summary>
     Public Function IsLastAppearance(ByVal btnNumber As Integer, ByVal btnType As Unique.DTO.Table.SetTypeButton.ButtonType, ByVal directoryLineGuid As Guid, ByVal deletingEntireSet As Boolean) As Boolean
         'does this button have a number
-        If (Not GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, btnNumber, btnType, 0, DataRowVersion.Current))) Then
+        If (Not GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, btnNumber, btnType, 0, DataRowVersion.Current))) Then
             Return True
         End If
 
@@ -47,7 +47,7 @@ Public Class NumberAppearanceManager
 
             ' A reply with no DataTable is treated as having no dependents, so the result is True.
             If (Not args.HashTable("DataTable") Is Nothing) Then
-                Dim currentDevice As Guid = confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.DeviceGUID, DataRowVersion.Current)
+                Dim currentDevice As Guid = confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current)
                 Dim dt As DataTable = CType(args.HashTable("DataTable"), DataTable)
                 Dim found As Boolean = False
                 For Each row As DataRow In dt.Rows
@@ -64,7 +64,7 @@ Public Class NumberAppearanceManager
                         Else
                             'want to check for another appearance on the same set (ex: a secondary appearance)
                             'get all the buttons on the current set that are linked to the same directory line
-                            found = (From b As DataRow In confSet.Buttons.Select() Where b.RowState <> DataRowState.Deleted AndAlso Not GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False))) AndAlso CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False)), Guid) = directoryLineGuid Select b).Count > 0
+                            found = (From b As DataRow In confSet.Buttons.Select() Where b.RowState <> DataRowState.Deleted AndAlso Not GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False))) AndAlso CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False)), Guid) = directoryLineGuid Select b).Count > 0
                             If (found) Then
                                 Exit For
                             End If
@@ -92,7 +92,7 @@ Public Class NumberAppearanceManager
     Public Function GetHighestCallAppearanceForDelete(ByVal updatedNumberGuid As Guid) As Integer
         ' Max throws InvalidOperationException when no live button has a CallAppearance, so at
         ' least one must exist.
-        Return (From dr As DataRow In confSet.Buttons.Select() Where dr.RowState <> DataRowState.Deleted AndAlso dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.CallAppearance, False)) IsNot DBNull.Value Select CType(dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.CallAppearance, False)), Integer)).Max
+        Return (From dr As DataRow In confSet.Buttons.Select() Where dr.RowState <> DataRowState.Deleted AndAlso dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Call_Appearance_Number, False)) IsNot DBNull.Value Select CType(dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Call_Appearance_Number, False)), Integer)).Max
     End Function
 
     ''' <summary>
@@ -103,9 +103,9 @@ Public Class NumberAppearanceManager
     Private Sub ChangeNumbering(ByVal currBtnNumber As Integer, ByVal currBtnType As Unique.DTO.Table.SetTypeButton.ButtonType, ByVal updatedNumberGuid As Guid, ByVal updatedDirLineGuid As Guid, ByVal forDelete As Boolean)
         Dim curApp As Integer = 1
         'only want to update primary buttons
-        For Each dr As DataRow In (From b As DataRow In confSet.Buttons.Select() Where b.RowState <> DataRowState.Deleted AndAlso CType(b.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Type, False)), Integer) = 0 Select b).OrderBy(Function(b As DataRow) CType(b.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType, False)), Integer)).ThenBy(Function(b As DataRow) CType(b.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber, False)), Integer))
-            Dim number As Integer = CType(dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber, False)), Integer)
-            Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType, False)), Unique.DTO.Table.SetTypeButton.ButtonType)
+        For Each dr As DataRow In (From b As DataRow In confSet.Buttons.Select() Where b.RowState <> DataRowState.Deleted AndAlso CType(b.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ConfSetButtonType, False)), Integer) = 0 Select b).OrderBy(Function(b As DataRow) CType(b.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type, False)), Integer)).ThenBy(Function(b As DataRow) CType(b.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number, False)), Integer))
+            Dim number As Integer = CType(dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number, False)), Integer)
+            Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(dr.Item(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type, False)), Unique.DTO.Table.SetTypeButton.ButtonType)
             If (forDelete) Then
                 'skip the original number, nothing to do with this button
                 If (number = currBtnNumber AndAlso btnType = currBtnType) Then
@@ -116,12 +116,12 @@ Public Class NumberAppearanceManager
             End If
 
             'does this button have a number?
-            If (Not GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.SourceData, number, btnType, 0, DataRowVersion.Current))) Then
-                Dim btnDirLineGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.SourceData, number, btnType, 0, DataRowVersion.Current)
-                Dim numGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.PrimaryButtonNumberGUID, number, btnType, 0, DataRowVersion.Current)
+            If (Not GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.DirectoryLineGUID, number, btnType, 0, DataRowVersion.Current))) Then
+                Dim btnDirLineGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLineGUID, number, btnType, 0, DataRowVersion.Current)
+                Dim numGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, number, btnType, 0, DataRowVersion.Current)
                 If (btnDirLineGuid = updatedNumberGuid) Then
                     ' Channel 0 only; other channels of the button are not renumbered.
-                    confSet.SetButtonValue(ConfiguredSetButton.Fields.CallAppearance, curApp, number, btnType, 0)
+                    confSet.SetButtonValue(ConfiguredSetButton.Fields.Call_Appearance_Number, curApp, number, btnType, 0)
                     curApp += 1
                 End If
             End If
@@ -133,16 +133,16 @@ Public Class NumberAppearanceManager
     ''' still be read here.
     ''' </summary>
     Private Sub confSet_BeforeButtonDeleted(ByVal sender As Object, ByVal e As ButtonChangedEventArgs)
-        If (GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.SourceData, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current))) Then
+        If (GuidHelper.IsGuidValueEmpty(confSet.GetButtonValue(ConfiguredSetButton.Fields.DirectoryLineGUID, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current))) Then
             'nothing to do, no number
             Exit Sub
         End If
 
-        Dim nt As Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType = CType(confSet.GetButtonValue(ConfiguredSetButton.Fields.Type, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current), Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)
+        Dim nt As Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType = CType(confSet.GetButtonValue(ConfiguredSetButton.Fields.ConfSetButtonType, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current), Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)
         'only want to handle primary button deletes
-        If (nt = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Primary) Then
-            Dim btnDirLineGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.SourceData, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current)
-            Dim numGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.PrimaryButtonNumberGUID, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current)
+        If (nt = Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number) Then
+            Dim btnDirLineGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLineGUID, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current)
+            Dim numGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current)
 
             ' Renumbering comes first so the remaining buttons are consistent before the links are
             ' reassigned.
@@ -160,11 +160,11 @@ Public Class NumberAppearanceManager
     Protected Overridable Sub OnNumberChanged(ByVal s As Object, ByVal e As NumberChangedEventArgs)
         If (String.IsNullOrEmpty(e.Number)) Then
             'deleting the number, need to update the appearances
-            confSet.SetButtonValue(ConfiguredSetButton.Fields.CallAppearance, 0, e.BtnNumber, e.BtnType, 0)
+            confSet.SetButtonValue(ConfiguredSetButton.Fields.Call_Appearance_Number, 0, e.BtnNumber, e.BtnType, 0)
 
         Else
             'button added, but it may already have a primary number assigned to it
-            Dim numGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.PrimaryButtonNumberGUID, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current)
+            Dim numGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, e.BtnNumber, e.BtnType, 0, DataRowVersion.Current)
             ChangeNumbering(e.BtnNumber, e.BtnType, e.NumberGuid, numGuid, False)
         End If
 
@@ -183,9 +183,9 @@ Public Class NumberAppearanceManager
     ''' is asked whether this one is still primary.
     ''' </summary>
     Private Sub UpdateMultipleAppearanceRelationship(ByVal numberGuid As Guid, ByVal btnNumber As Integer, ByVal btnType As Unique.DTO.Table.SetTypeButton.ButtonType, ByVal btnChannel As Integer)
-        Dim directoryLineGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.ButtonDirLineGUID, btnNumber, btnType, 0, DataRowVersion.Current)
+        Dim directoryLineGuid As Guid = confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLineGUID, btnNumber, btnType, 0, DataRowVersion.Current)
         'look for another button on the same set that has the same number
-        Dim dr As IOrderedEnumerable(Of DataRow) = (From b As DataRow In confSet.Buttons.Select() Where b.RowState <> DataRowState.Deleted AndAlso b.RowState <> DataRowState.Detached AndAlso (directoryLineGuid <> CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonDirLineGUID, False)), Guid)) AndAlso ((GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False))) OrElse (Not GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False))) AndAlso CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False)), Guid) <> confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.PrimaryButtonNumberGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)))) AndAlso (Not GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SourceData, False)))) AndAlso (CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.SourceData, False)), Guid) = numberGuid) Select b).OrderBy(Function(b As DataRow) CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonType, False)), Integer)).ThenBy(Function(b As DataRow) CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumber, False)), Integer))
+        Dim dr As IOrderedEnumerable(Of DataRow) = (From b As DataRow In confSet.Buttons.Select() Where b.RowState <> DataRowState.Deleted AndAlso b.RowState <> DataRowState.Detached AndAlso (directoryLineGuid <> CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID, False)), Guid)) AndAlso ((GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False))) OrElse (Not GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False))) AndAlso CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False)), Guid) <> confSet.GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current)))) AndAlso (Not GuidHelper.IsGuidValueEmpty(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID, False)))) AndAlso (CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID, False)), Guid) = numberGuid) Select b).OrderBy(Function(b As DataRow) CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type, False)), Integer)).ThenBy(Function(b As DataRow) CType(b(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Number, False)), Integer))
         If (dr.Count > 0) Then
             ' The Appearance column is kept read-only outside these writes and is reopened only
             ' for them.
@@ -194,14 +194,14 @@ Public Class NumberAppearanceManager
             Dim appValue As Object
             ' An unlinked match is itself a primary, so this button links to that button's
             ' PrimaryButtonNumberGUID. Otherwise it shares the match's existing link.
-            If (GuidHelper.IsGuidValueEmpty(dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False)))) Then
-                appValue = dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryButtonNumberGUID, False))
+            If (GuidHelper.IsGuidValueEmpty(dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False)))) Then
+                appValue = dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID, False))
                 'update the other appearance button to primary
                 dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Appearance, False)) = PrimaryAppearance
             Else
-                appValue = dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, False))
+                appValue = dr2(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, False))
             End If
-            confSet.SetButtonValue(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, appValue, btnNumber, btnType, btnChannel)
+            confSet.SetButtonValue(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, appValue, btnNumber, btnType, btnChannel)
             'update this button to secondary
             confSet.SetButtonValue(ConfiguredSetButton.Fields.Appearance, SecondaryAppearance, btnNumber, btnType, btnChannel)
             Me.confSet.Buttons.Columns(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Appearance, False)).ReadOnly = True
@@ -238,7 +238,7 @@ Public Class NumberAppearanceManager
             Me.confSet.Buttons.Columns(confSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Appearance, False)).ReadOnly = True
 
             ' Links to whatever the reply holds under "GUID"; the request sent numberGuid there.
-            confSet.SetButtonValue(ConfiguredSetButton.Fields.ButtonNumberLinkGUID, guidValue, btnNumber, btnType, 0)
+            confSet.SetButtonValue(ConfiguredSetButton.Fields.PrimaryDirectoryLineListingGUID, guidValue, btnNumber, btnType, 0)
 
         End If
     End Sub

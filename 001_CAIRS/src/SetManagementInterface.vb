@@ -93,11 +93,11 @@ Public Class SetManagementInterface
             ' Keeps the page of the selection's kind on the one that holds it. Group numbers are
             ' one-based, so GroupNumber 3 gives index 2.
             Me.m_currentStanGrp = Me.SelectedAppearance.GroupNumber - 1
-        ElseIf Me.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Soft AndAlso Me.SelectedAppearance.GroupNumber <> Me.m_currentSoftGrp Then
+        ElseIf Me.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey AndAlso Me.SelectedAppearance.GroupNumber <> Me.m_currentSoftGrp Then
             Me.m_currentSoftGrp = Me.SelectedAppearance.GroupNumber - 1
         ElseIf Me.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Feature AndAlso Me.SelectedAppearance.GroupNumber <> Me.m_currentFeatureGrp Then
             Me.m_currentFeatureGrp = Me.SelectedAppearance.GroupNumber - 1
-        ElseIf Me.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.AIEUOZD AndAlso Me.SelectedAppearance.GroupNumber <> Me.m_currentExpansionGrp Then
+        ElseIf Me.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion AndAlso Me.SelectedAppearance.GroupNumber <> Me.m_currentExpansionGrp Then
             Me.m_currentExpansionGrp = Me.SelectedAppearance.GroupNumber - 1
         End If
         ClickButton(configuredSet.SelectedAppearance.ButtonNumber, configuredSet.SelectedAppearance.ButtonType)
@@ -142,29 +142,29 @@ Public Class SetManagementInterface
         Dim setTypeButtonSchema As Unique.CAIRS.Common.Schema.SetTypeButton = New Unique.CAIRS.Common.Schema.SetTypeButton()
         For Each setTypeButtonRow As DataRow In Me.configuredSet.SetType.Tables(setTypeButtonSchema.TableName).Rows
             ' Make sure we set the text alignment to default
-            Dim textAlign As SetTypeButton.TextAlignment = SetTypeButton.TextAlignment.MiddleLeft
-            If setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.TextAlignment, False)) IsNot DBNull.Value Then
+            Dim textAlign As SetTypeButton.TextAlignment = SetTypeButton.TextAlignment.Left
+            If setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Text_Alignment, False)) IsNot DBNull.Value Then
                 ' The cast does not check the value. A stored alignment other than the nine
                 ' handled in GetTruncatedString makes that method throw when the key is drawn.
-                textAlign = CType(CShort(setTypeButtonRow(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.TextAlignment.ToString())), SetTypeButton.TextAlignment)
+                textAlign = CType(CShort(setTypeButtonRow(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Text_Alignment.ToString())), SetTypeButton.TextAlignment)
             End If
 
             ' Make sure we set the font color to default
             Dim fontColor As Color = Color.Black
-            If setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.FontColor, False)) IsNot DBNull.Value Then
+            If setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Text_Color, False)) IsNot DBNull.Value Then
                 ' FromWin32 reads the value as a Win32 COLORREF with red in the low byte: 255
                 ' gives red, and 16711680 (&HFF0000) gives blue.
-                fontColor = System.Drawing.ColorTranslator.FromWin32(CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.FontColor, False))))
+                fontColor = System.Drawing.ColorTranslator.FromWin32(CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Text_Color, False))))
             End If
             ' Descriptors take corner points, not sizes: x2 = LabelLeft + LabelWidth and y2 =
             ' LabelTop + LabelHeight. LabelLeft 10 with LabelWidth 40 gives x1 10, x2 50 and a
             ' Width of 40. A DBNull in any of these columns, in ButtonType or in Id makes its
             ' conversion throw.
-            Me._physicalButtons.Add(New ButtonDescriptor(CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LabelLeft, False))), _
-                                                         CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LabelTop, False))), _
-                                                         CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LabelLeft, False))) + CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LabelWidth, False))), _
-                                                         CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LabelTop, False))) + CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LabelHeight, False))), _
-                                                         CType(CByte(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.ButtonType, False))), SetTypeButton.ButtonType), CType(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Id, False)), Guid), _
+            Me._physicalButtons.Add(New ButtonDescriptor(CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LeftPosition, False))), _
+                                                         CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.TopPosition, False))), _
+                                                         CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.LeftPosition, False))) + CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Width, False))), _
+                                                         CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.TopPosition, False))) + CInt(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Height, False))), _
+                                                         CType(CByte(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.Button_Type, False))), SetTypeButton.ButtonType), CType(setTypeButtonRow(setTypeButtonSchema.Fn(Unique.CAIRS.Common.Schema.SetTypeButton.Fields.GUID, False)), Guid), _
                                                          textAlign, fontColor))
         Next            ' Loop all set type buttons to create buttons
     End Sub
@@ -191,7 +191,7 @@ Public Class SetManagementInterface
                     End If
                 Next
             Next
-        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Soft Then
+        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey Then
             For Each softEntry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.SoftGroups
                 For Each appearance As ButtonAppearance In softEntry.Value
                     If appearance.ButtonNumber = btnNumber AndAlso appearance.ButtonType = btnType Then
@@ -213,7 +213,7 @@ Public Class SetManagementInterface
                     End If
                 Next
             Next
-        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.AIEUOZD Then
+        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion Then
             For Each expEntry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.ExpansionGroups
                 For Each appearance As ButtonAppearance In expEntry.Value
                     If appearance.ButtonNumber = btnNumber AndAlso appearance.ButtonType = btnType Then
@@ -312,7 +312,7 @@ Public Class SetManagementInterface
                     For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.StandardGroups
                         Dim appList As List(Of ButtonAppearance) = entry.Value
                         For Each appearance As ButtonAppearance In appList
-                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureNumber.ToString())) Then
+                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.Button_Number.ToString())) Then
                                 appearance.ButtonDisplay = ""
                                 appearance.Appearance = ButtonAppearance.AppearanceType.Empty
                             End If
@@ -323,7 +323,7 @@ Public Class SetManagementInterface
                     For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.SoftGroups
                         Dim appList As List(Of ButtonAppearance) = entry.Value
                         For Each appearance As ButtonAppearance In appList
-                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureNumber.ToString())) Then
+                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.Button_Number.ToString())) Then
                                 appearance.ButtonDisplay = ""
                                 appearance.Appearance = ButtonAppearance.AppearanceType.Empty
                             End If
@@ -334,7 +334,7 @@ Public Class SetManagementInterface
                     For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.FeatureGroups
                         Dim appList As List(Of ButtonAppearance) = entry.Value
                         For Each appearance As ButtonAppearance In appList
-                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureNumber.ToString())) Then
+                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.Button_Number.ToString())) Then
                                 appearance.ButtonDisplay = ""
                                 appearance.Appearance = ButtonAppearance.AppearanceType.Empty
                             End If
@@ -345,7 +345,7 @@ Public Class SetManagementInterface
                     For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.ExpansionGroups
                         Dim appList As List(Of ButtonAppearance) = entry.Value
                         For Each appearance As ButtonAppearance In appList
-                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FeatureNumber.ToString())) Then
+                            If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.Button_Number.ToString())) Then
                                 appearance.ButtonDisplay = ""
                                 appearance.Appearance = ButtonAppearance.AppearanceType.Empty
                             End If
@@ -364,13 +364,13 @@ Public Class SetManagementInterface
                 For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.StandardGroups
                     Dim appList As List(Of ButtonAppearance) = entry.Value
                     For Each appearance As ButtonAppearance In appList
-                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNumber.ToString())) Then
+                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString())) Then
                             If appearance.Appearance = ButtonAppearance.AppearanceType.Number AndAlso foundFirstNumber Then
                                 Exit For
                             Else
                                 ' FeatureNameID becomes the shown text, and the appearance is
                                 ' marked FkmFeature.
-                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNameID.ToString()).ToString()
+                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Feature_Name.ToString()).ToString()
                                 appearance.Appearance = ButtonAppearance.AppearanceType.FkmFeature
                             End If
                             ' Exit For leaves only this appearance list. Each row therefore
@@ -384,11 +384,11 @@ Public Class SetManagementInterface
                 For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.SoftGroups
                     Dim appList As List(Of ButtonAppearance) = entry.Value
                     For Each appearance As ButtonAppearance In appList
-                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNumber.ToString())) Then
+                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString())) Then
                             If appearance.Appearance = ButtonAppearance.AppearanceType.Number AndAlso foundFirstNumber Then
                                 Exit For
                             Else
-                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNameID.ToString()).ToString()
+                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Feature_Name.ToString()).ToString()
                                 appearance.Appearance = ButtonAppearance.AppearanceType.FkmFeature
                             End If
                             Exit For
@@ -400,11 +400,11 @@ Public Class SetManagementInterface
                 For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.FeatureGroups
                     Dim appList As List(Of ButtonAppearance) = entry.Value
                     For Each appearance As ButtonAppearance In appList
-                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNumber.ToString())) Then
+                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString())) Then
                             If appearance.Appearance = ButtonAppearance.AppearanceType.Number AndAlso foundFirstNumber Then
                                 Exit For
                             Else
-                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNameID.ToString()).ToString()
+                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Feature_Name.ToString()).ToString()
                                 appearance.Appearance = ButtonAppearance.AppearanceType.FkmFeature
                             End If
                             Exit For
@@ -416,11 +416,11 @@ Public Class SetManagementInterface
                 For Each entry As KeyValuePair(Of Guid, List(Of ButtonAppearance)) In Me.configuredSet.ExpansionGroups
                     Dim appList As List(Of ButtonAppearance) = entry.Value
                     For Each appearance As ButtonAppearance In appList
-                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNumber.ToString())) Then
+                        If appearance.ButtonNumber = CInt(row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString())) Then
                             If appearance.Appearance = ButtonAppearance.AppearanceType.Number AndAlso foundFirstNumber Then
                                 Exit For
                             Else
-                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNameID.ToString()).ToString()
+                                appearance.ButtonDisplay = row(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Feature_Name.ToString()).ToString()
                                 appearance.Appearance = ButtonAppearance.AppearanceType.FkmFeature
                             End If
                             Exit For
@@ -482,7 +482,7 @@ Public Class SetManagementInterface
                             DrawButtonAppearance(g, bd, ba)
                         End If
                     Next
-                Case SetTypeButton.ButtonType.Soft
+                Case SetTypeButton.ButtonType.Softkey
                     Dim softGroup As List(Of ButtonAppearance) = configuredSet.SoftGroups(bd.ButtonGUID)
                     For Each ba As ButtonAppearance In softGroup
                         If (ba.GroupNumber - 1) = Me.m_currentSoftGrp Then
@@ -496,7 +496,7 @@ Public Class SetManagementInterface
                             DrawButtonAppearance(g, bd, ba)
                         End If
                     Next
-                Case SetTypeButton.ButtonType.AIEUOZD
+                Case SetTypeButton.ButtonType.Expansion
                     Dim expansionGroup As List(Of ButtonAppearance) = configuredSet.ExpansionGroups(bd.ButtonGUID)
                     For Each ba As ButtonAppearance In expansionGroup
                         If (ba.GroupNumber - 1) = Me.m_currentExpansionGrp Then
@@ -520,31 +520,31 @@ Public Class SetManagementInterface
         Dim location As Point
         Dim x As Int32, y As Int32
         Select Case align
-            Case SetTypeButton.TextAlignment.TopLeft
+            Case SetTypeButton.TextAlignment.Top_Left
                 y = topLeft.Y
                 x = topLeft.X
-            Case SetTypeButton.TextAlignment.TopCenter
+            Case SetTypeButton.TextAlignment.Top
                 y = topLeft.Y
                 x = Me.GetMiddleX(topLeft.X, btnSize.Width, CInt(textSize.Width))
-            Case SetTypeButton.TextAlignment.TopRight
+            Case SetTypeButton.TextAlignment.Top_Right
                 y = topLeft.Y
                 x = Me.GetRightX(topLeft.X, btnSize.Width, CInt(textSize.Width))
-            Case SetTypeButton.TextAlignment.MiddleLeft
+            Case SetTypeButton.TextAlignment.Left
                 y = Me.GetMiddleY(topLeft.Y, btnSize.Height, CInt(textSize.Height))
                 x = topLeft.X
-            Case SetTypeButton.TextAlignment.MiddleCenter
+            Case SetTypeButton.TextAlignment.Middle
                 y = Me.GetMiddleY(topLeft.Y, btnSize.Height, CInt(textSize.Height))
                 x = Me.GetMiddleX(topLeft.X, btnSize.Width, CInt(textSize.Width))
-            Case SetTypeButton.TextAlignment.MiddleRight
+            Case SetTypeButton.TextAlignment.Right
                 y = Me.GetMiddleY(topLeft.Y, btnSize.Height, CInt(textSize.Height))
                 x = Me.GetRightX(topLeft.X, btnSize.Width, CInt(textSize.Width))
-            Case SetTypeButton.TextAlignment.BottomLeft
+            Case SetTypeButton.TextAlignment.Bottom_Left
                 y = Me.GetBottomY(topLeft.Y, btnSize.Height, CInt(textSize.Height))
                 x = topLeft.X
-            Case SetTypeButton.TextAlignment.BottomCenter
+            Case SetTypeButton.TextAlignment.Bottom
                 y = Me.GetBottomY(topLeft.Y, btnSize.Height, CInt(textSize.Height))
                 x = Me.GetMiddleX(topLeft.X, btnSize.Width, CInt(textSize.Width))
-            Case SetTypeButton.TextAlignment.BottomRight
+            Case SetTypeButton.TextAlignment.Bottom_Right
                 y = Me.GetBottomY(topLeft.Y, btnSize.Height, CInt(textSize.Height))
                 x = Me.GetRightX(topLeft.X, btnSize.Width, CInt(textSize.Width))
         End Select
@@ -576,11 +576,11 @@ Public Class SetManagementInterface
 
     Private Function GetTruncatedString(g As Graphics, text As String, ByRef textSize As SizeF, bd As ButtonDescriptor, ba As ButtonAppearance) As String
         Select Case bd.ButtonAlignment
-            Case SetTypeButton.TextAlignment.TopLeft, SetTypeButton.TextAlignment.MiddleLeft, SetTypeButton.TextAlignment.BottomLeft
+            Case SetTypeButton.TextAlignment.Top_Left, SetTypeButton.TextAlignment.Left, SetTypeButton.TextAlignment.Bottom_Left
                 Return Me.GetLeftAlignedString(g, text, textSize, bd, ba)
-            Case SetTypeButton.TextAlignment.TopRight, SetTypeButton.TextAlignment.MiddleRight, SetTypeButton.TextAlignment.BottomRight
+            Case SetTypeButton.TextAlignment.Top_Right, SetTypeButton.TextAlignment.Right, SetTypeButton.TextAlignment.Bottom_Right
                 Return Me.GetRightAlignedString(g, text, textSize, bd, ba)
-            Case SetTypeButton.TextAlignment.TopCenter, SetTypeButton.TextAlignment.MiddleCenter, SetTypeButton.TextAlignment.BottomCenter
+            Case SetTypeButton.TextAlignment.Top, SetTypeButton.TextAlignment.Middle, SetTypeButton.TextAlignment.Bottom
                 Return Me.GetMiddleAlignedString(g, text, textSize, bd, ba)
         End Select
         ' Reached only for an alignment outside the nine listed, for example a stored value that
@@ -659,11 +659,11 @@ Public Class SetManagementInterface
         Dim buttonCollection As Dictionary(Of Guid, List(Of ButtonAppearance)) = Nothing
         If appearance.ButtonType = SetTypeButton.ButtonType.Standard Then
             buttonCollection = Me.configuredSet.StandardGroups
-        ElseIf appearance.ButtonType = SetTypeButton.ButtonType.Soft Then
+        ElseIf appearance.ButtonType = SetTypeButton.ButtonType.Softkey Then
             buttonCollection = Me.configuredSet.SoftGroups
         ElseIf appearance.ButtonType = SetTypeButton.ButtonType.Feature Then
             buttonCollection = Me.configuredSet.FeatureGroups
-        ElseIf appearance.ButtonType = SetTypeButton.ButtonType.AIEUOZD Then
+        ElseIf appearance.ButtonType = SetTypeButton.ButtonType.Expansion Then
             buttonCollection = Me.configuredSet.ExpansionGroups
         End If
         If buttonCollection IsNot Nothing Then
@@ -688,11 +688,11 @@ Public Class SetManagementInterface
         Dim colls As Dictionary(Of Guid, List(Of ButtonAppearance))
         If btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
             colls = Me.configuredSet.StandardGroups
-        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Soft Then
+        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey Then
             colls = Me.ConfiguredSet.SoftGroups
         ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Feature Then
             colls = Me.configuredSet.FeatureGroups
-        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.AIEUOZD Then
+        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion Then
             colls = Me.configuredSet.ExpansionGroups
         Else
             Return
@@ -722,11 +722,11 @@ Public Class SetManagementInterface
         Dim grpDict As Dictionary(Of Guid, List(Of ButtonAppearance))
         If btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
             grpDict = Me.configuredSet.StandardGroups
-        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Soft Then
+        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey Then
             grpDict = Me.ConfiguredSet.SoftGroups
         ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Feature Then
             grpDict = Me.configuredSet.FeatureGroups
-        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.AIEUOZD Then
+        ElseIf btnType = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion Then
             grpDict = Me.configuredSet.ExpansionGroups
         Else
             Return
@@ -744,11 +744,11 @@ Public Class SetManagementInterface
                     If Me.configuredSet.SelectedAppearance.GroupNumber > 0 Then
                         If Me.configuredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                             Me.m_currentStanGrp = Me.configuredSet.SelectedAppearance.GroupNumber - 1
-                        ElseIf Me.configuredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Soft Then
+                        ElseIf Me.configuredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Softkey Then
                             Me.m_currentSoftGrp = Me.configuredSet.SelectedAppearance.GroupNumber - 1
                         ElseIf Me.configuredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Feature Then
                             Me.m_currentFeatureGrp = Me.configuredSet.SelectedAppearance.GroupNumber - 1
-                        ElseIf Me.configuredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.AIEUOZD Then
+                        ElseIf Me.configuredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Expansion Then
                             Me.m_currentExpansionGrp = Me.configuredSet.SelectedAppearance.GroupNumber - 1
                         End If
                     End If
@@ -810,7 +810,7 @@ Public Class SetManagementInterface
                             End If
                             Me.Invalidate()
                             Exit For
-                        Case SetTypeButton.ButtonType.Soft
+                        Case SetTypeButton.ButtonType.Softkey
                             Me.m_selectedButton = i
                             Dim possibleGroups As List(Of ButtonAppearance) = Me.configuredSet.SoftGroups(i.ButtonGUID)
                             ' Soft, feature and expansion keys select only an appearance on the
@@ -825,16 +825,16 @@ Public Class SetManagementInterface
                             Next
                             Me.Invalidate()
                             Exit For
-                        Case SetTypeButton.ButtonType.NextStandard
+                        Case SetTypeButton.ButtonType.NextStandardButtonGroup
                             Me.Do_NextStandard()
                             Exit For
-                        Case SetTypeButton.ButtonType.PreviousStandard
+                        Case SetTypeButton.ButtonType.PreviousStandardButtonGroup
                             Me.Do_PrevStandard()
                             Exit For
-                        Case SetTypeButton.ButtonType.NextSoft
+                        Case SetTypeButton.ButtonType.NextSoftkeyButtonGroup
                             Me.Do_NextSoft()
                             Exit For
-                        Case SetTypeButton.ButtonType.PreviousSoft
+                        Case SetTypeButton.ButtonType.PreviousSoftkeyButtonGroup
                             Me.Do_PrevSoft()
                             Exit For
                         Case SetTypeButton.ButtonType.Feature
@@ -849,11 +849,11 @@ Public Class SetManagementInterface
                             Next
                             Me.Invalidate()
                             Exit For
-                        Case Unique.DTO.Table.SetTypeButton.ButtonType.PrevFeature
+                        Case Unique.DTO.Table.SetTypeButton.ButtonType.PreviousFeatureButtonGroup
                             Me.Do_PrevFeature()
-                        Case Unique.DTO.Table.SetTypeButton.ButtonType.NextFeature
+                        Case Unique.DTO.Table.SetTypeButton.ButtonType.NextFeatureButtonGroup
                             Me.Do_NextFeature()
-                        Case SetTypeButton.ButtonType.AIEUOZD
+                        Case SetTypeButton.ButtonType.Expansion
                             Me.m_selectedButton = i
                             Dim possibleGroups As List(Of ButtonAppearance) = Me.configuredSet.ExpansionGroups(i.ButtonGUID)
                             For Each appearance As ButtonAppearance In possibleGroups

@@ -164,10 +164,10 @@ Public Class frmSetManagementDetail
         Dim returnValue As String = ""
 
         Select Case btnType
-            Case Unique.DTO.Table.SetTypeButton.ButtonType.DigitalPad
+            Case Unique.DTO.Table.SetTypeButton.ButtonType.Softkey
                 _physicalSoftCount += 1
                 returnValue = CStr(_physicalSoftCount)
-            Case Unique.DTO.Table.SetTypeButton.ButtonType.Physical
+            Case Unique.DTO.Table.SetTypeButton.ButtonType.Standard
                 _physicalStndCount += 1
                 returnValue = CStr(_physicalStndCount)
             Case Unique.DTO.Table.SetTypeButton.ButtonType.Feature

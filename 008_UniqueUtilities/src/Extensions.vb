@@ -98,4 +98,13 @@ Public Module Extensions
 
 #End Region
 
+
+    ''' <summary>
+    ''' Marks a column required (or not) for the edit grids: the IsRequired extended property that
+    ''' Extenders.DataObject.Properties.ColumnRequired reads.
+    ''' </summary>
+    <Runtime.CompilerServices.Extension()>
+    Public Sub SetColumnRequired(ByVal col As DataColumn, ByVal required As Boolean)
+        Extenders.DataObject.Properties.ColumnRequired(col) = required
+    End Sub
 End Module

@@ -20,7 +20,7 @@ namespace Unique.CAIRS
     public class Version
     {
 
-        private const string VERSIONPARTIALPATH = @"Versioning\SchemaMetadata.json";
+        private static readonly string VERSIONPARTIALPATH = Path.Combine("Versioning", "SchemaMetadata.json");
         private const string UNIQUECAIRS = "Unique.Cairs";
         public string VersionPath { get; set; }
 

@@ -164,25 +164,25 @@ Public Class SwitchSyncRecurrenceMain
         Dim cmmDaily As New DAOHelper.DAOCommandBuilder(DAO)
         Dim dailyTableSchema As New Schema.SwitchSyncDaily
         cmmDaily.AddRawSQLText("SELECT * FROM " & dailyTableSchema.TableName & " WHERE ")
-        cmmDaily.AddSQLExpression(dailyTableSchema.Fn(Schema.SwitchSyncDaily.Fields.DailyRecurrenceMainRecGuid), "=", recurrenceId, DbType.Guid)
+        cmmDaily.AddSQLExpression(dailyTableSchema.Fn(Schema.SwitchSyncDaily.Fields.RequestMainGUID), "=", recurrenceId, DbType.Guid)
         ds.Tables.Add(DAO.FillDataTable(cmmDaily.BuildDbCommand, dailyTableSchema.TableName, False, False))
 
         Dim cmmWeekly As New DAOHelper.DAOCommandBuilder(DAO)
         Dim weeklyTableSchema As New Schema.SwitchSyncWeekly
         cmmWeekly.AddRawSQLText("SELECT * FROM " & weeklyTableSchema.TableName & " WHERE ")
-        cmmWeekly.AddSQLExpression(weeklyTableSchema.Fn(Schema.SwitchSyncWeekly.Fields.WeeklyRecurrenceMainRecGuid), "=", recurrenceId, DbType.Guid)
+        cmmWeekly.AddSQLExpression(weeklyTableSchema.Fn(Schema.SwitchSyncWeekly.Fields.RequestMainGUID), "=", recurrenceId, DbType.Guid)
         ds.Tables.Add(DAO.FillDataTable(cmmWeekly.BuildDbCommand, weeklyTableSchema.TableName, False, False))
 
         Dim cmmMonthly As New DAOHelper.DAOCommandBuilder(DAO)
         Dim monthlyTableSchema As New Schema.SwitchSyncMonthly
         cmmMonthly.AddRawSQLText("SELECT * FROM " & monthlyTableSchema.TableName & " WHERE ")
-        cmmMonthly.AddSQLExpression(monthlyTableSchema.Fn(Schema.SwitchSyncMonthly.Fields.MonthlyRecurrenceMainRecGuid), "=", recurrenceId, DbType.Guid)
+        cmmMonthly.AddSQLExpression(monthlyTableSchema.Fn(Schema.SwitchSyncMonthly.Fields.RequestMainGUID), "=", recurrenceId, DbType.Guid)
         ds.Tables.Add(DAO.FillDataTable(cmmMonthly.BuildDbCommand, monthlyTableSchema.TableName, False, False))
 
         Dim cmmYearly As New DAOHelper.DAOCommandBuilder(DAO)
         Dim yearlyTableSchema As New Schema.SwitchSyncYearly
         cmmYearly.AddRawSQLText("SELECT * FROM " & yearlyTableSchema.TableName & " WHERE ")
-        cmmYearly.AddSQLExpression(yearlyTableSchema.Fn(Schema.SwitchSyncYearly.Fields.YearlyRecurrenceMainRecGuid), "=", recurrenceId, DbType.Guid)
+        cmmYearly.AddSQLExpression(yearlyTableSchema.Fn(Schema.SwitchSyncYearly.Fields.RequestMainGUID), "=", recurrenceId, DbType.Guid)
         ds.Tables.Add(DAO.FillDataTable(cmmYearly.BuildDbCommand, yearlyTableSchema.TableName, False, False))
 
         p_modelState.HashTable.Add(DAO.DataObjName, ds)

@@ -126,7 +126,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
 
         ' The progress total is twice the number of entries because both passes step once per
         ' entry.
-        Using serviceLogHelper As New Framework.CESService.ServiceLogHelper(p_modelState, dtoList.Count * 2)
+        Using serviceLogHelper As New Common.Helpers.DAOCore.Log.ServiceLogHelper(p_modelState, dtoList.Count * 2)
             serviceLogHelper.UpdateMessage("Step 1 of 2. Removing earlier account status changes for the same day.")
             Dim lastDTO As Table.AccountStatusManagement.DTOBasic = Nothing
             Dim deletedDtoGuids As New HashSet(Of Guid)
@@ -299,9 +299,9 @@ Public Class AccountStatusManagement : Inherits DAOBase
     Private Function GetLastAccountBillDate(ByVal thisAccountGuid As Guid) As Date?
         Dim schema As New Common.Schema.BilledHistory
         Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID), , thisAccountGuid)
-        Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem, , "ORDER BY " & schema.Fn(Common.Schema.BilledHistory.Fields.bill_cycle_end) & " DESC", 1)
+        Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem, , "ORDER BY " & schema.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date) & " DESC", 1)
         If dt.Rows.Count > 0 Then
-            Return CDate(dt.Rows(0).Item(schema.Fn(Common.Schema.BilledHistory.Fields.bill_cycle_end)))
+            Return CDate(dt.Rows(0).Item(schema.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date)))
         Else
             Return Nothing
         End If
@@ -423,19 +423,19 @@ Public Class AccountStatusManagement : Inherits DAOBase
     Private Sub UpdateAccountStatus__CloseAccount_AccountEquipmentAndServices(statusDTO As Table.AccountStatusManagement.DTOBasic)
         ' The account's billed assignment is found through its BAC association. When there is
         ' none, the shared routine gets Nothing and does nothing.
-        Dim assoc = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BilledAssignmentBACAssoc.DTOBasic).TrySingle(statusDTO.BillingAccountGUID, Table.BilledAssignmentBACAssoc.FieldName.BillingAccountGUID)
+        Dim assoc = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BilledAssignmentBACAssoc.DTOBasic).TrySingle(statusDTO.BillingAccountGUID, Table.BilledAssignmentBACAssoc.SchemaDef.FdBillingAccountGUID)
         UpdateAccountStatus__CloseAccount__EquipmentAndServices(statusDTO, assoc?.BilledAssignmentGUID)
     End Sub
 
     Private Sub UpdateAccountStatus__CloseAccount_SubscriberEquipmentAndServices(statusDTO As Table.AccountStatusManagement.DTOBasic)
-        Dim acctSubAssocInfo = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BillingAccountSubscriberAssoc.DTOBasic).TrySingle(statusDTO.BillingAccountGUID, Table.BillingAccountSubscriberAssoc.FieldName.BillingAccountGUID)
+        Dim acctSubAssocInfo = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BillingAccountSubscriberAssoc.DTOBasic).TrySingle(statusDTO.BillingAccountGUID, Table.BillingAccountSubscriberAssoc.SchemaDef.FdBillingAccountGUID)
         ' With no subscriber linked to the account, there is nothing to close on the
         ' subscriber side.
         Dim subscriberId As Guid = (acctSubAssocInfo?.SubscriberGUID).GetValueOrDefault()
         If subscriberId = Guid.Empty Then
             Exit Sub
         End If
-        Dim billSubAssocInfo = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BilledAssignSubscriberAssoc.DTOBasic).TrySingle(subscriberId, Table.BilledAssignSubscriberAssoc.FieldName.SubscriberGUID)
+        Dim billSubAssocInfo = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BilledAssignSubscriberAssoc.DTOBasic).TrySingle(subscriberId, Table.BilledAssignSubscriberAssoc.SchemaDef.FdSubscriberGUID)
 
         UpdateAccountStatus__CloseAccount__EquipmentAndServices(statusDTO, billSubAssocInfo?.BilledAssignmentGUID)
     End Sub
@@ -446,10 +446,10 @@ Public Class AccountStatusManagement : Inherits DAOBase
 
         Dim backDateStartDate As Date = statusDTO.DateRequested.Date
         Dim schema As New Common.Schema.EquipmentServiceAssignedItem
-        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.assigned_item_guid),, thisBASGuid.Value)
+        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.GUID),, thisBASGuid.Value)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem)
-        Dim endOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.remove_date)).Ordinal
-        Dim startOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.date_added)).Ordinal
+        Dim endOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date)).Ordinal
+        Dim startOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Install_Date)).Ordinal
         Dim thisEndDate, thisStartDate As Date
         Dim spanChanged As Boolean = False
 
@@ -485,8 +485,8 @@ Public Class AccountStatusManagement : Inherits DAOBase
     Private Sub DoSelectAccountCurrentSattus(ByVal p_modelState As Unique.Utilities.ModelState)
         Dim billingAccountGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable.Item("GUID"))
         Dim schema As New Common.Schema.View.BillingAccountCurrentStatus()
-        Dim billingAcctGuid As String = schema.Fn(Common.Schema.View.BillingAccountCurrentStatus.Fields.billing_account_guid)
-        Dim dateRequested As String = schema.Fn(Common.Schema.View.BillingAccountCurrentStatus.Fields.date_requested)
+        Dim billingAcctGuid As String = schema.Fn(Common.Schema.View.BillingAccountCurrentStatus.Fields.GUID)
+        Dim dateRequested As String = schema.Fn(Common.Schema.View.BillingAccountCurrentStatus.Fields.Effective_Date)
         Dim acctStatusSI As New Utilities.Search.Item(billingAcctGuid, "=", billingAccountGUID)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.ViewName, acctStatusSI)
 

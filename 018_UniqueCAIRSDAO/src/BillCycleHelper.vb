@@ -37,7 +37,7 @@ Partial Friend Class BillExecution
 
             ' The field must hold a date, since DBNull will not convert; only its month and day
             ' are used.
-            Dim dueTime As Date = drCycle(Me.SchCycle.Fn(Me.SchCycle.StartDateTime, False))
+            Dim dueTime As Date = drCycle(Me.SchCycle.Fn(Common.Schema.BillingCyclePlan.Fields.Due_Date, False))
             Dim dueDateTime As New Date(dteNextToDate.Year, dueTime.Month, dueTime.Day)
             ' The due date never falls before the period end: a due day of 1/15 against an end of
             ' 12/31 of Y gives 1/15 of Y+1.
@@ -74,13 +74,13 @@ Partial Friend Class BillExecution
             ' table.
             Dim dtTo As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(schHistory, False, False)
             Dim drNew As DataRow = dtTo.NewRow
-            drNew(schHistory.Fn(schHistory.Guid, False)) = Guid.NewGuid
-            drNew(schHistory.Fn(schHistory.FromDate, False)) = fromDate
-            drNew(schHistory.Fn(schHistory.ToDate, False)) = toDate
-            drNew(schHistory.Fn(schHistory.LastEditDate, False)) = Now
-            drNew(schHistory.Fn(schHistory.BillingAccountGuid, False)) = bacGuid
-            drNew(schHistory.Fn(schHistory.DueDated, False)) = dueDate
-            drNew(schHistory.Fn(schHistory.FiscalYear, False)) = fiscalYear
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.GUID, False)) = Guid.NewGuid
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.Bill_From_Date, False)) = fromDate
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date, False)) = toDate
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.LastEditDate, False)) = Now
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID, False)) = bacGuid
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.Due_Date, False)) = dueDate
+            drNew(schHistory.Fn(Common.Schema.BilledHistory.Fields.Fiscal_Year, False)) = fiscalYear
             dtTo.Rows.Add(drNew)
             Return drNew
 

@@ -284,7 +284,7 @@ Partial Friend Class BillExecution
                 ' close rows inside one range are ignored.
                 For Each statusRecord As DTO.Table.AccountStatusManagement.DTOBasic In lst
                     Select Case statusRecord.Status
-                        Case AccountStatusManagement.Status.Closed, AccountStatusManagement.Status.LeaveOfAbsence
+                        Case DTO.Table.BillingAccount.Status.Closed, DTO.Table.BillingAccount.Status.Suspended
                             If currentLogRecord Is Nothing Then
                                 '' close. create a new close record.
                                 currentLogRecord = New BillingRange

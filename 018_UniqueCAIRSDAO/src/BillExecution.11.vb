@@ -23,7 +23,7 @@ Friend Partial Class BillExecution
             ' Balance-only runs assign no calls to the bill, so there is nothing under this
             ' bill's GUID to summarise.
             If ForBalanceOnly Then Return
-            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Updating billed call summary by " & schCallSummary.FieldDef.GetSummarizedFieldDescription() & ".", ServiceManagerLogging.NotificationLevel.Notice)
+            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Updating billed call summary by " & schCallSummary.FieldDef.GetSummarizedFieldDescription() & ".", ServiceManagerLogging.NotificationLevel.Standard)
 
             Dim schCallRecord As New Common.Schema.CallRecord
             Dim scHCallTypes As New Common.Schema.UCE_CallTypes
@@ -299,7 +299,7 @@ Friend Partial Class BillExecution
             Dim schCall As New Common.Schema.CallRecord
 
             Dim selectFields = New List(Of DAODataCommand.ISelectField)
-            selectFields.Add(DAODataCommand.SelectField.CreateMatching(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, False), SQLAggregateFunction.SUMAggregate))
+            selectFields.Add(DAODataCommand.SelectField.CreateMatching(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, False), SQLAggregateFunction.SUM))
             Dim sqlBuilder = db.CreateCommandBuilder()
             sqlBuilder.AddSelectFromTableWithFieldList(selectFields, schCall.TableName, False)
 
@@ -330,7 +330,7 @@ Friend Partial Class BillExecution
             Dim schCall As New Common.Schema.CallRecord
             Dim schBilledHistory As New BilledHistory
 
-            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Updating call record billed history reference.", ServiceManagerLogging.NotificationLevel.Notice)
+            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Updating call record billed history reference.", ServiceManagerLogging.NotificationLevel.Standard)
 
             'Note - if we are only calcing the account charges and not actually billing -- bypass updating the cost for the execution.
             '       We assume that billed calls have the same cost as the billing execution, and we will capture
@@ -386,18 +386,18 @@ Friend Partial Class BillExecution
             ' With no calls assigned, a 0 charge is still recorded and the summary queries are
             ' skipped.
             If updateRows = 0 Then
-                If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("There were no call records to bill for this account.", ServiceManagerLogging.NotificationLevel.Notice)
+                If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("There were no call records to bill for this account.", ServiceManagerLogging.NotificationLevel.Standard)
                 newBillRecord.AddNonMissionFundedCallCharge(0D)
                 Return updateRows
             End If
 
-            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Getting total cost for billed calls.", ServiceManagerLogging.NotificationLevel.Notice)
+            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Getting total cost for billed calls.", ServiceManagerLogging.NotificationLevel.Standard)
             sqlBuilder = ExecuteBill_CallRecords_UpdateBilledHistoryReferenceDetail_BuildCallSummary(schCall.TableName, billingExecutionGUID, isAccountFunded, isTypeFunded, specialCallTypes)
             Using cmd As Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
                 newBillRecord.AddNonMissionFundedCallCharge(ConvHelper.TryDecimal(db.ExecutionManager.ExecuteScalar(cmd), 0D))
             End Using
 
-            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Getting total cost for reimbursable billed calls.", ServiceManagerLogging.NotificationLevel.Notice)
+            If m_processManager IsNot Nothing Then m_processManager.UpdateMessage("Getting total cost for reimbursable billed calls.", ServiceManagerLogging.NotificationLevel.Standard)
             sqlBuilder = ExecuteBill_CallRecords_UpdateBilledHistoryReferenceDetail_BuildCallSummary("CallRecordList", billingExecutionGUID, isAccountFunded, isTypeFunded, specialCallTypes)
             Using cmd As Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
                 newBillRecord.AddMissionFundedCallCharge(ConvHelper.TryDecimal(db.ExecutionManager.ExecuteScalar(cmd), 0D))

@@ -182,7 +182,7 @@ Partial Class BillExecution
 
             With b
                 .AddRawSQLText("SELECT ")
-                .AddRawSQLText(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.AccountGUID, True))
+                .AddRawSQLText(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountGUID, True))
                 .AddRawSQLText(", ")
                 .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.CallType, True))
                 .AddRawSQLText(" FROM ")
@@ -194,7 +194,7 @@ Partial Class BillExecution
                 .AddRawSQLText(" = ")
                 .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.CallTypeGUID, True))
                 .AddRawSQLText(" WHERE ")
-                .AddSQLExpression(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.AccountGUID), "=", accountGuid)
+                .AddSQLExpression(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountGUID), "=", accountGuid)
             End With
             Return Helper.FillDataTable(b.BuildDbCommand(), tblBilledHistoryRecord.TableName, True)
         End Function
@@ -363,7 +363,7 @@ Partial Class BillExecution
                 .AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(basaAssoc.TableName, basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.SubscriberGUID), _
                     tblSub.TableName, tblSub.Fn(SubscriberMain.Fields.GUID), True))
                 .AddRawSQLText(" WHERE ")
-                .AddSQLExpression(basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.AccountGUID), "=", accountGuid)
+                .AddSQLExpression(basaAssoc.Fn(Schema.BillingAccountSubscriberAssoc.Fields.BillingAccountGUID), "=", accountGuid)
             End With
 
             Dim tblSubs = m_daoHelper.FillDataTable(cb.BuildDbCommand(), basaAssoc.TableName, True)
@@ -466,7 +466,7 @@ Partial Class BillExecution
                     sw2.Stop()
                     ' Per-order timing logs at Detail level so that large accounts don't flood the
                     ' Info log.
-                    LogUpdateMessage("Billing Work Order equipment and services - finished record in " & sw2.Elapsed.TotalMinutes & " minutes.", ServiceManagerLogging.NotificationLevel.Detail)
+                    LogUpdateMessage("Billing Work Order equipment and services - finished record in " & sw2.Elapsed.TotalMinutes & " minutes.", ServiceManagerLogging.NotificationLevel.Detailed)
                 Next
 
             End If
@@ -515,8 +515,8 @@ Partial Class BillExecution
             m_executionCommands.CmdManageInvalidAccountRange.ValidateAccountData(billedAssnGuid, accountManagementData)
             ' Ranges are taken for the bill's account only, even though the data is loaded by
             ' billed assignment.
-            Dim allRecurringRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring)
-            Dim allOneTimeRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, DTO.Table.BilledAssignmentAccounts.ChargeType.OneTime)
+            Dim allRecurringRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges)
+            Dim allOneTimeRange As AccountManagementList = accountManagementData.GetBillingRangeListForAccount(accountGuid, DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges)
 
             ExecuteBill_EquipmentAndServices__BillAssignment_OneTimeAndRecurring(newBillRecord, billedAssnGuid, allRecurringRange, allOneTimeRange)
 

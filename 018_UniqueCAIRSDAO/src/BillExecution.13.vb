@@ -43,10 +43,10 @@ Partial Class BillExecution
         ''' Removes the account's closed periods from the computed ranges, so nothing is billed
         ''' inside a closed period. When there are no closed dates, the list is returned unchanged.
         ''' </summary>
-        Private Function ExcludeClosedAccountDatesFromNextBillRange(ByVal lstNextBillRange As List(Of BilledAssignmentAccount), newBillRecord As BillHistoryRecord) As List(Of BilledAssignmentAccount)
+        Private Function ExcludeClosedAccountDatesFromNextBillRange(ByVal lstNextBillRange As List(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount), newBillRecord As BillHistoryRecord) As List(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount)
             If newBillRecord.LstClosedDates.Any = False Then Return lstNextBillRange
 
-            Dim mgr As RangeManager(Of BilledAssignmentAccount) = New RangeManager(Of BilledAssignmentAccount)()
+            Dim mgr As RangeManager(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount) = New RangeManager(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount)()
             Dim closedDatesAsBilledAssignmentAccountList = mgr.TranslateRangeList(newBillRecord.LstClosedDates)
             Dim result = mgr.RemoveRangeListFromMasterRangeList(lstNextBillRange, closedDatesAsBilledAssignmentAccountList)
 
@@ -59,10 +59,10 @@ Partial Class BillExecution
             If accountManagementHelper.IsRangeActiveForFiscalYear(newBillRecord.FiscalYearRange) = False Then Return
             ' The ranges already billed for this item, account and fiscal year. New ranges are
             ' computed around them.
-            Dim prevRanges As List(Of BilledAssignmentAccount) = m_executionCommands.CmdLastRecurringDate.GetChargeBillingDateRangeList(item.Guid, newBillRecord.BillingAccountGUID, newBillRecord.FiscalYear)
+            Dim prevRanges As List(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount) = m_executionCommands.CmdLastRecurringDate.GetChargeBillingDateRangeList(item.Guid, newBillRecord.BillingAccountGUID, newBillRecord.FiscalYear)
 
             'Given the Current Range, Bill from the Last Billed Recurring Date to either the current range end date or today. (Bill To Date)
-            Dim nextRanges As List(Of BilledAssignmentAccount) = accountManagementHelper.GetBillingRangesForRecurringCharge(item, newBillRecord.FiscalYearRange, newBillRecord.BillToDate, prevRanges)
+            Dim nextRanges As List(Of Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount) = accountManagementHelper.GetBillingRangesForRecurringCharge(item, newBillRecord.FiscalYearRange, newBillRecord.BillToDate, prevRanges)
 
             ' This runs after the ranges are built from prior billing. If every range falls in a
             ' closed period, the list is empty and the item is skipped below.
@@ -78,32 +78,32 @@ Partial Class BillExecution
             ' and whatever TransferChargeData sets. A field that TransferChargeData sets only
             ' under a condition, such as the type-of-service fields, keeps its value from the
             ' previous range unless that range sets it again.
-            Dim insertCharge As New BilledAssignmentItemRecurring
+            Dim insertCharge As New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentItemRecurring
             chargeInfo.TransferDataTo(insertCharge)
 
             Dim prorateCharge As New ProrateChargeManager
 
-            For Each dtoRange As BilledAssignmentAccount In nextRanges
+            For Each dtoRange As Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount In nextRanges
                 insertCharge.BillFromDate = dtoRange.BillingStartDate
                 insertCharge.BillToDate = dtoRange.BillingEndDate.Value
 
                 'NOTE:  Account Already Assigned By ChargeInfo
                 ExecuteBill_EquipmentAndServices_TransferChargeData(insertCharge, newBillRecord, item, dtoRange)
-                insertCharge.RecurringCharge = prorateCharge.ProrateRecurringCost(item.RecurringCost, item.Quantity, dtoRange.BillingStartDate, dtoRange.BillingEndDate.Value)
+                insertCharge.Charge = prorateCharge.ProrateRecurringCost(item.RecurringCost, item.Quantity, dtoRange.BillingStartDate, dtoRange.BillingEndDate.Value)
                 ' This must stay after TransferChargeData, because that call copies
                 ' IsAutomaticAdjustment from the range. An adjustment range bills the prorated
                 ' amount as a credit.
                 If insertCharge.IsAutomaticAdjustment = True Then
-                    insertCharge.RecurringCharge = Decimal.Negate(insertCharge.RecurringCharge)
+                    insertCharge.Charge = Decimal.Negate(insertCharge.Charge)
                 End If
 
 
                 ' Totals are added even on balance-only runs, so a balance run gives the same
                 ' figures without inserting rows.
                 If insertCharge.IsChargeReimbursable = True Then
-                    newBillRecord.AddMissionFundedRecurringCharge(insertCharge.RecurringCharge)
+                    newBillRecord.AddMissionFundedRecurringCharge(insertCharge.Charge)
                 Else
-                    newBillRecord.AddNonMissionFundedRecurringCharge(insertCharge.RecurringCharge)
+                    newBillRecord.AddNonMissionFundedRecurringCharge(insertCharge.Charge)
                 End If
 
                 ' On a balance-only run only the totals change and no charge row is written.
@@ -121,31 +121,31 @@ Partial Class BillExecution
                 'A duplicate expected to occur if one-time charge assignment occurred before the end of the FY
                 Return
             End If
-            Dim accountMgtInfo As BilledAssignmentAccount = accountManagementHelper.GetAccountManagementForOneTimeCharge(item, newBillRecord.FiscalYearRange, newBillRecord.BillToDate)
+            Dim accountMgtInfo As Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount = accountManagementHelper.GetAccountManagementForOneTimeCharge(item, newBillRecord.FiscalYearRange, newBillRecord.BillToDate)
             ' With no account information for the charge in this fiscal year, the item is not
             ' billed.
             If accountMgtInfo Is Nothing Then Return
             Dim chargeInfo As EquipmentBillingInfo = m_executionCommands.CmdGetEquipmentBillingInfo.GetEquipmentBillingInfo(item.Guid, False)
             chargeInfo.BuildingName = buildingName
 
-            Dim insertCharge As New BilledAssignmentItemOneTime
+            Dim insertCharge As New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentItemOneTime
             chargeInfo.TransferDataTo(insertCharge)
             ExecuteBill_EquipmentAndServices_TransferChargeData(insertCharge, newBillRecord, item, accountMgtInfo)
             ' For example, 3.335 × 3 = 10.005. Decimal Math.Round rounds half to even, so this
             ' gives 10.00.
-            insertCharge.OneTimeCharge = Math.Round(item.OneTimeCost * item.Quantity, 2)
+            insertCharge.Charge = Math.Round(item.OneTimeCost * item.Quantity, 2)
 
             If insertCharge.IsChargeReimbursable = True Then
-                newBillRecord.AddMissionFundedOneTimeCharge(insertCharge.OneTimeCharge)
+                newBillRecord.AddMissionFundedOneTimeCharge(insertCharge.Charge)
             Else
-                newBillRecord.AddNonMissionFundedOneTimeCharge(insertCharge.OneTimeCharge)
+                newBillRecord.AddNonMissionFundedOneTimeCharge(insertCharge.Charge)
             End If
 
             If ForBalanceOnly = False Then
                 m_executionCommands.CmdInsertOneTimeCharge.AddRecord(insertCharge)
             End If
         End Sub
-        Private Sub ExecuteBill_EquipmentAndServices_TransferChargeData(ByVal chargeRecord As IBilledHistoryEquipmentCharge, ByVal newBillRecord As BillHistoryRecord, ByVal item As BilledAssignmentItemForBilling, ByVal accountInfo As BilledAssignmentAccount)
+        Private Sub ExecuteBill_EquipmentAndServices_TransferChargeData(ByVal chargeRecord As IBilledHistoryEquipmentCharge, ByVal newBillRecord As BillHistoryRecord, ByVal item As BilledAssignmentItemForBilling, ByVal accountInfo As Unique.CAIRS.Common.Helpers.DTOBasic.Billing.BilledAssignmentAccount)
             chargeRecord.BilledAssignmentItemGUID = item.Guid
             chargeRecord.BilledHistoryGUID = newBillRecord.Guid
 
@@ -461,7 +461,7 @@ Partial Class BillExecution
             'Behaviors are used for extensibility purposes (works with billing policy)
             If dtoCharge.OneTimeCost.GetValueOrDefault(Decimal.Zero) = 0 Then
                 Dim policy = ResolveZeroCostBillingPolicy(dtoCharge)
-                If policy <> DTO.Table.EquipmentServiceType.ZeroCostBillingPolicy.DoNotExcludeZeroResults Then Return False
+                If policy <> DTO.Table.EquipmentServiceType.ZeroCostBillingPolicy.Bill_as_One_Time_Charge Then Return False
             End If
 
             Select Case ResolveChargeSourceBillingPolicy(dtoCharge)

@@ -13,7 +13,7 @@ Partial Class BillExecution
             ' gets no one-time row.
             If dtoCharge.OneTimeCost = 0 Then
                 If dtoCharge.RecurringCost <> 0 Then Return False
-                If dtoCharge.ZeroCostBillingPolicy <> Common.Schema.EquipmentServiceType.ZeroCostBillingPolicy.ZeroCharge Then Return False
+                If dtoCharge.ZeroCostBillingPolicy <> Common.Schema.EquipmentServiceType.ZeroCostBillingPolicy.Bill_as_One_Time_Charge Then Return False
             End If
 
             ' Policies other than the two below bill the charge at its full cost.
@@ -243,9 +243,9 @@ Partial Class BillExecution
             cmd.AddCommaToSQLText()
             cmd.AddRawSQLText(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.LastBillingDate))
             cmd.AddCommaToSQLText()
-            cmd.AddRawSQLText(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.StartDate))
+            cmd.AddRawSQLText(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Install_Date))
             cmd.AddCommaToSQLText()
-            cmd.AddRawSQLText(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EndDate))
+            cmd.AddRawSQLText(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date))
             cmd.AddCommaToSQLText()
             cmd.AddRawSQLText(schAssnItem.FnAdditional(Common.Schema.View.EquipmentServiceBilledRecurringHistory.AdditionalFields.NextBillingDate))
             cmd.AddCommaToSQLText()
@@ -263,7 +263,7 @@ Partial Class BillExecution
 
             Dim swhere = New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
             swhere.AddItemToSearch(New Utilities.Search.Item(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID), "=", billAssnGuid, DbType.Guid))
-            swhere.AddItemToSearch(New Utilities.Search.Item(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.StartDate), "<=", newBillRecord.BillToDate, DbType.Date))
+            swhere.AddItemToSearch(New Utilities.Search.Item(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Install_Date), "<=", newBillRecord.BillToDate, DbType.Date))
 
             ' Without an account reader, only rows with no billing account are selected.
             If accountReader Is Nothing Then
@@ -276,13 +276,13 @@ Partial Class BillExecution
             ' is never true. Without them, items with no end date or no next billing date would
             ' drop out. Only rows whose next billing date equals their end date are excluded.
             Dim swhereEnd = New Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
-            Dim fnEndDate = schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EndDate, True)
+            Dim fnEndDate = schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date, True)
             Dim fieldNextBillingDate = schAssnItem.AdditionalViewFieldItem(Common.Schema.View.EquipmentServiceBilledRecurringHistory.AdditionalFields.NextBillingDate)
             swhereEnd.AddItemToSearch(New Utilities.Search.Item(fnEndDate,
                                                                 "<>",
                                                                 fieldNextBillingDate,
                                                                 Nothing))
-            swhereEnd.AddItemToSearch(New Utilities.Search.Item(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.EndDate), " IS ", DBNull.Value, DbType.Date))
+            swhereEnd.AddItemToSearch(New Utilities.Search.Item(schAssnItem.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date), " IS ", DBNull.Value, DbType.Date))
             swhereEnd.AddItemToSearch(New Utilities.Search.Item(fieldNextBillingDate.NameInView, " IS ", DBNull.Value, DbType.Date))
             swhere.AddGroupToSearch(swhereEnd)
 
@@ -304,7 +304,7 @@ Partial Class BillExecution
             ' ZeroChargeRecurring policy, and this overload does not look at the one-time cost.
             If dtoCharge.RecurringCost.GetValueOrDefault = 0 Then
                 Dim zeroCostBillingPolicy = ResolveZeroCostBillingPolicy(dtoCharge)
-                If zeroCostBillingPolicy <> Common.Schema.EquipmentServiceType.ZeroCostBillingPolicy.ZeroChargeRecurring Then Return False
+                If zeroCostBillingPolicy <> Common.Schema.EquipmentServiceType.ZeroCostBillingPolicy.Bill_as_Recurring_Charge Then Return False
             End If
 
             ' NoChargeIfVendorImported skips the charge. ZeroChargeIfVendorImported still bills it
@@ -324,7 +324,7 @@ Partial Class BillExecution
             ' item is billed only through its one-time charge.
             If dtoCharge.RecurringCost = 0 Then
                 If dtoCharge.OneTimeCost <> 0 Then Return False
-                If dtoCharge.ZeroCostBillingPolicy <> Common.Schema.EquipmentServiceType.ZeroCostBillingPolicy.ZeroChargeRecurring Then Return False
+                If dtoCharge.ZeroCostBillingPolicy <> Common.Schema.EquipmentServiceType.ZeroCostBillingPolicy.Bill_as_Recurring_Charge Then Return False
             End If
 
             ' Same outcomes as the other overload: skip, or bill at zero by changing the caller's

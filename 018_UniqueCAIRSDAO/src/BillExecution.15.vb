@@ -346,7 +346,7 @@ Partial Friend Class BillExecution
         Friend ReadOnly Property IncludeOneTimeCharges As Boolean
             Get
                 Select Case ChargeType
-                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.ALL, DTO.Table.BilledAssignmentAccounts.ChargeType.OneTime
+                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges, DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges
                         Return True
                     Case Else
                         Return False
@@ -358,7 +358,7 @@ Partial Friend Class BillExecution
         Friend ReadOnly Property IncludeRecurringCharges As Boolean
             Get
                 Select Case ChargeType
-                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.ALL, DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring
+                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges, DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges
                         Return True
                     Case Else
                         Return False
@@ -369,7 +369,7 @@ Partial Friend Class BillExecution
         Friend ReadOnly Property IncludeCallCharges As Boolean
             Get
                 Select Case ChargeType
-                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.ALL, DTO.Table.BilledAssignmentAccounts.ChargeType.CallCharge
+                    Case DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges, DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges
                         Return True
                     Case Else
                         Return False

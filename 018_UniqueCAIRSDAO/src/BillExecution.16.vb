@@ -266,7 +266,7 @@ Partial Friend Class BillExecution
             Dim rsObj As DataTable = m_daoBaseClass.DoSelectWithoutDisplay(viwPRBC.ViewName, srchFilter, False, , , "*")
 
             'Must have data, or we are in trouble.
-            If Not rsObj.IsDataTableWithRows Then
+            If Not Utilities.ADOMod.IsDataTableWithRows(rsObj) Then
                 Throw New ApplicationException("Failed to load related bill for account, " & m_helpBillRecord.Values.AccountNumber & ".  Error attempting to generate billing report.")
             End If
 
@@ -401,7 +401,7 @@ Partial Friend Class BillExecution
             bldr.AddCommaToSQLText()
             bldr.AddRawSQLText(fnOrgLevel)
             bldr.AddRawSQLText(" FROM ")
-            bldr.AddRawSQLText(ADOMod.SQLInnerJoin(bac.TableName, bac.Fn(CAIRS.Common.Schema.BillingAccountOrgAssoc.Fields.OrgDataGUID), org.TableName, org.Fn(CAIRS.Common.Schema.OrgData.Fields.OrgDataGUID), True))
+            bldr.AddRawSQLText(ADOMod.SQLInnerJoin(bac.TableName, bac.Fn(CAIRS.Common.Schema.BillingAccountOrgAssoc.Fields.OrganizationGUID), org.TableName, org.Fn(CAIRS.Common.Schema.OrgData.Fields.OrgDataGUID), True))
             bldr.AddRawSQLText(" WHERE ")
             bldr.AddSQLExpression(bac.Fn(CAIRS.Common.Schema.BillingAccountOrgAssoc.Fields.BillingAccountGUID, True), "=", "BACGuid", bacGuid, DbType.Guid, True)
             ' Ordering by level and then name lets the loop below stop at the first larger
@@ -491,7 +491,7 @@ Partial Friend Class BillExecution
             DAOEntry.ProcessRequest(model, m_daoBaseClass.UserPrivileges)
 
             Dim rsObj As DataSet = model.HashTable.Item("DataSet")
-            If rsObj.IsDatasetWithRows Then
+            If Utilities.ADOMod.IsDatasetWithRows(rsObj) Then
 
                 Dim rs As DataTable = rsObj.Tables(0)
 
@@ -563,7 +563,7 @@ Partial Friend Class BillExecution
 
             selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.CurrentStatementDate, True)))
             selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.LastStatementDate, True)))
-            selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.PaymentDueDate, True)))
+            selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.Due_Date, True)))
 
             'Balances
             selFldList.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(schBH.Fn(CAIRS.Common.Schema.BilledHistory.Fields.UnPaidNonReimbursableBalance, True)))

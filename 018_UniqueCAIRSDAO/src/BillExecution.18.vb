@@ -44,9 +44,9 @@ Partial Friend Class BillExecution
             ' concatenation in SQL; if either part is NULL the whole value is NULL.
             Dim caseExpression As String = schOrgData.Fn(OrgData.Fields.Code) & " + ' ~~~ ' + " & schOrgData.Fn(OrgData.Fields.Name)
 
-            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Comments)))
-            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.CreateDate)))
-            result.Add(DAODataCommand.SelectField.CreateMatching(schTos.Fn(Common.Schema.TypeOfService.Fields.Name)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Note)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Date)))
+            result.Add(DAODataCommand.SelectField.CreateMatching(schTos.Fn(Common.Schema.TypeOfService.Fields.Type_of_Service_Name)))
             result.Add(DAODataCommand.SelectField.CreateMatching(schSite.Fn(Common.Schema.Site.Fields.Site)))
             ' The combined value is aliased with the organization code field name, so readers
             ' find it under that name and not under a separate alias.
@@ -69,7 +69,7 @@ Partial Friend Class BillExecution
             ' organization; those columns come back NULL.
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Common.Schema.Site.Fields.GUID))
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.TypeOfServiceGUID, True), schTos.TableName, schTos.Fn(Common.Schema.TypeOfService.Fields.GUID), False)
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrgDataGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrganizationGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
             cmdBuilder.AddWhereClause()
             ' Only adjustments of the current bill are exported.
             cmdBuilder.AddSQLExpression(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)

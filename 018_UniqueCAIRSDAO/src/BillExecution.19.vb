@@ -36,7 +36,7 @@ Partial Class BillExecution
             cmdBuilder.AddRawSQLText(tableName)
 
 
-            Dim searchGroup As Search.Group = New Search.Group(SearchOperator.andOperator)
+            Dim searchGroup As Search.Group = New Search.Group(SearchOperator.AND)
 
             ' The extra group is joined only when requested and not Nothing. Combined with the
             ' AND operator, it can only narrow the rows summed.
@@ -231,7 +231,7 @@ Partial Class BillExecution
 
             ' objImage must be a Byte array. The image is drawn at the canvas origin at its
             ' pixel size converted to points.
-            Dim myImage As System.Drawing.Image = ImageConverter.ImageFromByteArray(CType(objImage, Byte()))
+            Dim myImage As System.Drawing.Image = Utilities.ImageConverter.ImageFromByteArray(CType(objImage, Byte()))
             CType(myCanvas, Infragistics.Documents.Graphics.IGraphics).DrawImage(New Infragistics.Documents.Graphics.Image(myImage), 0, 0,
                                                                                  PixelsToPoints(myImage.Width), PixelsToPoints(myImage.Height), New Infragistics.Documents.Graphics.Color(Color.Black))
         End Sub
@@ -456,11 +456,11 @@ Partial Class BillExecution
             Dim dtStart As Date = Date.MinValue
             Dim dtEnd As Date = Date.MaxValue
 
-            If Not TypeOf (drOverlay(sch.Fn(Schema.BillOverlay.Fields.EffectiveStartDate))) Is DBNull Then
-                dtStart = CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.EffectiveStartDate)), Date)
+            If Not TypeOf (drOverlay(sch.Fn(Schema.BillOverlay.Fields.Element_Inclusion_Start_Date))) Is DBNull Then
+                dtStart = CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.Element_Inclusion_Start_Date)), Date)
             End If
-            If Not TypeOf (drOverlay(sch.Fn(Schema.BillOverlay.Fields.EffectiveEndDate))) Is DBNull Then
-                dtEnd = CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.EffectiveEndDate)), Date)
+            If Not TypeOf (drOverlay(sch.Fn(Schema.BillOverlay.Fields.Element_Inclusion_End_Date))) Is DBNull Then
+                dtEnd = CType(drOverlay(sch.Fn(Schema.BillOverlay.Fields.Element_Inclusion_End_Date)), Date)
             End If
 
             ' Both bounds are inclusive and compared against the current time of day. An end

@@ -75,11 +75,11 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		cmdBuilder.Append(" (SELECT TOP (1) ", New Object() {})
 		cmdBuilder.Append(schBuilding.Fn(Schema.Building.Fields.Building_Name, True), New Object() {})
 		cmdBuilder.AddFromClause()
-		cmdBuilder.AddLeftOuterJoin(schAssignment.TableName, schAssignment.Fn(Schema.Assignment.Fields.PrimaryKey, False), schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetDevice, False), True, Nothing, False)
-		cmdBuilder.AddLeftOuterJoin(schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetBldgGUIDS, False), schBuilding.TableName, schBuilding.Fn(Schema.Building.Fields.PrimaryKey, False), False, Nothing, False)
+		cmdBuilder.AddLeftOuterJoin(schAssignment.TableName, schAssignment.Fn(Schema.Assignment.Fields.GUID, False), schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetDevice, False), True, Nothing, False)
+		cmdBuilder.AddLeftOuterJoin(schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetBldgGUIDS, False), schBuilding.TableName, schBuilding.Fn(Schema.Building.Fields.GUID, False), False, Nothing, False)
 
 		cmdBuilder.AddWhereClause()
-		cmdBuilder.AddCompareFieldExpression(schAssignment.Fn(Schema.Assignment.Fields.AssgSetDevice, True), "=", schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, True))
+		cmdBuilder.AddCompareFieldExpression(schAssignment.Fn(Schema.Assignment.Fields.StandardSetGUID, True), "=", schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, True))
 		' Only the first assignment by install date, in ascending order, supplies the
 		' building.
 		cmdBuilder.AddOrderByClause()
@@ -262,7 +262,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		'create a new billed assignment so we won't have to go further up the chain to gather other foreign keys	
 		Dim drNewBilled As DataRow = dtTempBilled.NewRow()
 		Dim billedGuid As Guid = Guid.NewGuid
-		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.PrimaryKey, False)) = billedGuid
+		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID, False)) = billedGuid
 		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.AssignmentName, False)) = objAssignName
 		' CByte throws OverflowException if the assignment type's value is above 255.
 		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.AssignmentType, False)) = CByte(schAssoc.AssignmentType)
@@ -357,7 +357,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		' PrimaryNumberOnSet. Sets without a billed record are left to the add path.
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schPrimaryView.ViewName, schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.PrimaryKey), False, Nothing, False))
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID, False), schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.PrimaryKey, False), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID, False), schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.GUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		cmdBuilder.AddRawSQLText(schSetMain.Fn(Schema.SetMain.Fields.SiteGUID, True))
@@ -401,7 +401,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		' Only circuits that already have a billed record are compared. A circuit with a null
 		' site is not selected by "<>".
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.BilledAssignmentGUIDFieldName, schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.PrimaryKey, False), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.BilledAssignmentGUIDFieldName, schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.GUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Site, True))

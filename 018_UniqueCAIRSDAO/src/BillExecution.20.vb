@@ -36,7 +36,7 @@ Friend Partial Class BillExecution
             DefaultBillStartDate = p_defaultBillStartDate
             m_accountType = p_progressHelper.AccountType
             m_myDAO = p_progressHelper.myDAO
-            m_schCycle = New BillingCyclePlan
+            m_schCycle = New Common.Schema.BillingCyclePlan
             m_dtCycle = ExecuteTotalBill_GetBillCycle()
             m_progressHelper = p_progressHelper
         End Sub
@@ -45,7 +45,7 @@ Friend Partial Class BillExecution
             Dim searchCycle As New Search.Item(SchCycle.Fn(Schema.BillingCyclePlan.Fields.Account_Type, False), "=", AccountType, DbType.Byte, "", Search.SimpleSqlFunctionType.None)
             ' Cycles come back ordered by StartDayMonth. The loops below take the first cycle
             ' that matches, and periodStartDate is taken from the first row.
-            Return m_myDAO.DoSelectWithoutDisplay(SchCycle.TableName, searchCycle, True, " ORDER BY " & SchCycle.Fn(Schema.BillingCyclePlan.Fields.StartDayMonth, False), 0, "*", Nothing, False)
+            Return m_myDAO.DoSelectWithoutDisplay(SchCycle.TableName, searchCycle, True, " ORDER BY " & SchCycle.Fn(Schema.BillingCyclePlan.Fields.From_Date, False), 0, "*", Nothing, False)
         End Function
 
         Public ReadOnly Property AccountType() As Schema.BillingAccount.Account_Type
@@ -54,7 +54,7 @@ Friend Partial Class BillExecution
             End Get
         End Property
 
-        Public ReadOnly Property SchCycle() As BillingCyclePlan
+        Public ReadOnly Property SchCycle() As Common.Schema.BillingCyclePlan
             Get
                 Return m_schCycle
             End Get
@@ -154,8 +154,8 @@ Friend Partial Class BillExecution
             End If
             'set the first start date of the first period
 
-            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.FromDayMonth, False)).Ordinal
-            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.ToDayMonth, False)).Ordinal
+            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.From_Date, False)).Ordinal
+            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.To_Date, False)).Ordinal
             Dim periodTypeColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.PeriodType, False)).Ordinal
 
             'Determine next bill to date
@@ -263,8 +263,8 @@ Friend Partial Class BillExecution
 
                         If Not bacAssocBilledAssnGuid = Nothing Then
                             Dim schEquipServAssnItem As New Schema.EquipmentServiceAssignedItem
-                            Dim fromDateCol As String = schEquipServAssnItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.FromDate, False)
-                            Dim billedAssnGUIDCol As String = schEquipServAssnItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceAssignmentGUIDFK, False)
+                            Dim fromDateCol As String = schEquipServAssnItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.Install_Date, False)
+                            Dim billedAssnGUIDCol As String = schEquipServAssnItem.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID, False)
                             Dim sql As New DAOHelper.DAOCommandBuilder(myDAO)
 
                             sql.AddRawSQLText("SELECT TOP 1 ")
@@ -316,8 +316,8 @@ Friend Partial Class BillExecution
 
             'Now that we know a date, find the next date that is valid
             'when comparing a month and day only
-            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.FromDayMonth, False)).Ordinal
-            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.ToDayMonth, False)).Ordinal
+            Dim startDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.From_Date, False)).Ordinal
+            Dim toDayMonthColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.To_Date, False)).Ordinal
             Dim periodTypeColOrdinal As Integer = m_dtCycle.Columns(SchCycle.Fn(Schema.BillingCyclePlan.Fields.PeriodType, False)).Ordinal
             Dim intRow As Integer = 0
 

@@ -26,47 +26,47 @@ Partial Friend Class BillExecution
         Dim schBilledAssignment As New Schema.BilledAssignment
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schSeg.Fn(schSeg.Ckt_GUID))
+        builder.AddRawSQLText(schSeg.Fn(Schema.Segment.Fields.GUID))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schCircuit.Fn(schCircuit.Ckt_ID))
+        builder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schCircuit.Fn(schCircuit.Site_GUID))
+        builder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schBilledCircuitAssoc.Fn(schBilledCircuitAssoc.Billed_Assignment_GUID))
+        builder.AddRawSQLText(schBilledCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID))
         builder.AddRawSQLText(" AS ")
         ' The alias lets the column be found by this fixed name when the results are processed
         ' below.
         builder.AddRawSQLText("ParentBillAssnGuid")
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schBilledSeg.Fn(schBilledSeg.Assignment_GUID))
+        builder.AddRawSQLText(schBilledSeg.Fn(Schema.BilledAssignmentSegmentAssoc.Fields.BilledAssignmentGUID))
         builder.AddRawSQLText(" FROM ")
 
         builder.AddRawSQLText(ADOMod.SQLInnerJoin(schSeg.TableName, _
-                                                      schSeg.Fn(schSeg.Ckt_GUID, False), schBilledSeg.TableName, _
+                                                      schSeg.Fn(Schema.Segment.Fields.GUID, False), schBilledSeg.TableName, _
                                                       schBilledSeg.RecordGuidFieldName, True))
         builder.AddRawSQLText(ADOMod.SQLInnerJoin(schSeg.TableName, _
-                                                      schSeg.Fn(schSeg.Site_GUID, False), schCircuit.TableName, _
-                                                      schCircuit.Fn(schCircuit.Ckt_GUID, False), False))
+                                                      schSeg.Fn(Schema.Segment.Fields.CircuitGUID, False), schCircuit.TableName, _
+                                                      schCircuit.Fn(Schema.Circuit.Fields.GUID, False), False))
         builder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, _
-                                                      schCircuit.Fn(schCircuit.Ckt_GUID, False), schBilledCircuitAssoc.TableName, _
-                                                      schBilledCircuitAssoc.Fn(schBilledCircuitAssoc.Assignment_GUID, False), False))
+                                                      schCircuit.Fn(Schema.Circuit.Fields.GUID, False), schBilledCircuitAssoc.TableName, _
+                                                      schBilledCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.CircuitGUID, False), False))
         builder.AddRawSQLText(ADOMod.SQLInnerJoin(schBilledSeg.TableName, _
                                                       schBilledSeg.BilledAssignmentGUIDFieldName, schBilledAssignment.TableName, _
-                                                      schBilledAssignment.Fn(schBilledAssignment.Assignment_GUID, False), False))
+                                                      schBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID, False), False))
         ' SQL "<>" is never true when either side is NULL, so billed assignments with no site
         ' are picked up by the separate IS NULL test.
         builder.AddRawSQLText(" WHERE ")
-        builder.AddRawSQLText(schCircuit.Fn(schCircuit.Site_GUID))
+        builder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID))
         builder.AddRawSQLText("<>")
-        builder.AddRawSQLText(schBilledAssignment.Fn(schBilledAssignment.Site_GUID))
+        builder.AddRawSQLText(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.SiteGUID))
         builder.AddRawSQLText(" OR ")
-        builder.AddSQLExpression(schBilledAssignment.Fn(schBilledAssignment.Site_GUID), " IS ", DBNull.Value, DbType.Guid)
+        builder.AddSQLExpression(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.SiteGUID), " IS ", DBNull.Value, DbType.Guid)
 
         Dim dbcmd As DbCommand = builder.BuildDbCommand(True)
         dbcmd.CommandTimeout = DisplayBuilder.CommandTimeout
         Dim dtMissing As DataTable = helperDAO.FillDataTable(dbcmd, schBilledSeg.TableName, False, False)
 
-        UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schBilledSeg, dtMissing.Columns(schCircuit.Fn(schCircuit.Ckt_ID, False)).Ordinal, dtMissing.Columns(schSeg.Fn(schSeg.Ckt_GUID, False)).Ordinal, dtMissing.Columns(schCircuit.Fn(schCircuit.Site_GUID, False)).Ordinal, dtMissing.Columns("ParentBillAssnGuid").Ordinal)
+        UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schBilledSeg, dtMissing.Columns(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, False)).Ordinal, dtMissing.Columns(schSeg.Fn(Schema.Segment.Fields.GUID, False)).Ordinal, dtMissing.Columns(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, False)).Ordinal, dtMissing.Columns("ParentBillAssnGuid").Ordinal)
     End Sub
     ''' <summary>
     ''' Organizations have no primary site, so only a message is returned and nothing is
@@ -84,32 +84,32 @@ Partial Friend Class BillExecution
         Dim schBilledAssignment As New Schema.BilledAssignment
 
         builder.AddRawSQLText("SELECT ")
-        builder.AddRawSQLText(schWO.Fn(schWO.Order_Guid))
+        builder.AddRawSQLText(schWO.Fn(Schema.WorkOrderMain.Fields.GUID))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schWO.Fn(schWO.Order_Id))
+        builder.AddRawSQLText(schWO.Fn(Schema.WorkOrderMain.Fields.Order_Number))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schWO.Fn(schWO.Site_GUID))
+        builder.AddRawSQLText(schWO.Fn(Schema.WorkOrderMain.Fields.SiteGUID))
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(schBilledWO.Fn(schBilledWO.Assignment_GUID))
+        builder.AddRawSQLText(schBilledWO.Fn(Schema.BilledAssignmentOrderAssoc.Fields.BilledAssignmentGUID))
         builder.AddRawSQLText(" FROM ")
         builder.AddRawSQLText(ADOMod.SQLInnerJoin(schWO.TableName, _
-                                                      schWO.Fn(schWO.Order_Guid, False), schBilledWO.TableName, _
+                                                      schWO.Fn(Schema.WorkOrderMain.Fields.GUID, False), schBilledWO.TableName, _
                                                       schBilledWO.RecordGuidFieldName, True))
         builder.AddRawSQLText(ADOMod.SQLInnerJoin(schBilledWO.TableName, _
                                                       schBilledWO.BilledAssignmentGUIDFieldName, schBilledAssignment.TableName, _
-                                                      schBilledAssignment.Fn(schBilledAssignment.Assignment_GUID, False), False))
+                                                      schBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID, False), False))
         builder.AddRawSQLText(" WHERE ")
-        builder.AddRawSQLText(schWO.Fn(schWO.Site_GUID))
+        builder.AddRawSQLText(schWO.Fn(Schema.WorkOrderMain.Fields.SiteGUID))
         builder.AddRawSQLText("<>")
-        builder.AddRawSQLText(schBilledAssignment.Fn(schBilledAssignment.Site_GUID))
+        builder.AddRawSQLText(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.SiteGUID))
         builder.AddRawSQLText(" OR ")
-        builder.AddSQLExpression(schBilledAssignment.Fn(schBilledAssignment.Site_GUID), " IS ", DBNull.Value, DbType.Guid)
+        builder.AddSQLExpression(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.SiteGUID), " IS ", DBNull.Value, DbType.Guid)
 
         Dim dbcmd As DbCommand = builder.BuildDbCommand(True)
         dbcmd.CommandTimeout = DisplayBuilder.CommandTimeout
         Dim dtMissing As DataTable = helperDAO.FillDataTable(dbcmd, schBilledWO.TableName, False, False)
 
-        UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schBilledWO, dtMissing.Columns(schWO.Fn(schWO.Order_Id, False)).Ordinal, dtMissing.Columns(schWO.Fn(schWO.Order_Guid, False)).Ordinal, dtMissing.Columns(schWO.Fn(schWO.Site_GUID, False)).Ordinal, -1)
+        UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schBilledWO, dtMissing.Columns(schWO.Fn(Schema.WorkOrderMain.Fields.Order_Number, False)).Ordinal, dtMissing.Columns(schWO.Fn(Schema.WorkOrderMain.Fields.GUID, False)).Ordinal, dtMissing.Columns(schWO.Fn(Schema.WorkOrderMain.Fields.SiteGUID, False)).Ordinal, -1)
     End Sub
 
     ''' <summary>
@@ -128,7 +128,7 @@ Partial Friend Class BillExecution
 
         Dim schBillAssn As New Schema.BilledAssignment
         ' One search item is reused, and its parameter value is replaced on each pass.
-        Dim searchItem As New Search.Item(schBillAssn.Fn(schBillAssn.Assignment_GUID, False), "=", Guid.Empty, DbType.Guid)
+        Dim searchItem As New Search.Item(schBillAssn.Fn(Schema.BilledAssignment.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
 
         For Each dtr As DataRow In dtMissing.Rows
             searchItem.ParameterValue = CType(dtr(posBillAssnGuid), Guid)
@@ -143,9 +143,9 @@ Partial Friend Class BillExecution
             Dim siteGuid As Guid = GuidHelper.ObjectToGuid(dtr(posSiteGuid))
             ' An empty site GUID is stored as NULL, never as Guid.Empty.
             If siteGuid = Guid.Empty Then
-                drBillAssn(schBillAssn.Fn(schBillAssn.Site_GUID, False)) = DBNull.Value
+                drBillAssn(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID, False)) = DBNull.Value
             Else
-                drBillAssn(schBillAssn.Fn(schBillAssn.Site_GUID, False)) = siteGuid
+                drBillAssn(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID, False)) = siteGuid
             End If
             DoUpdateWithoutDisplay(dtBillAsn)
 
@@ -297,7 +297,7 @@ Partial Friend Class BillExecution
             ' 17, 16 days are subtracted to land on day 1.
             dateBillFrom = DateAdd(DateInterval.Day, -(dayOfMonth - 1), dateToday)
         Else
-            Dim dateLastBillTo As DateTime = CDate(drLastBill(schBH.Fn(schBH.Bill_RunDateTo, False)))
+            Dim dateLastBillTo As DateTime = CDate(drLastBill(schBH.Fn(BilledHistory.Fields.Bill_To_Date, False)))
             dateBillFrom = DateAdd(DateInterval.Day, 1, dateLastBillTo)
         End If
 
@@ -314,18 +314,18 @@ Partial Friend Class BillExecution
         Dim dtBH As DataTable = newDS.Tables(0)
 
         'Set some newDS table properties
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.Create_DateTime, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.Account_GUID, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.Bill_Id, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.Bill_Guid, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.Payment, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.CallCharge, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.OneTimeCharge, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.RecurringCharge, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.Company_Charge, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.CallMissionFundedCharge, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.OneTimeMissionFundedCharge, False)), True) = False
-        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(schBH.RecurringMissionFundedCharge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.UniqueCreatedDate, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.BillingAccountGUID, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Bill_Id, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.GUID, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Payment, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Total_Call_Charge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Total_OneTime_Charge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Total_Recurring_Charge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Company_Charge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Mission_Funded_Call_Charge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Mission_Funded_OneTime_Charge, False)), True) = False
+        Common.Display.Properties.ColumnVisible(dtBH.Columns(schBH.Fn(BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)), True) = False
 
         For Each col As DataColumn In dtBH.Columns
             ' Captions show underscores as spaces.
@@ -338,22 +338,22 @@ Partial Friend Class BillExecution
         ' added below.
         dtBH = Nothing
 
-        dr(schBH.Fn(schBH.Bill_Guid, False)) = Guid.NewGuid
-        dr(schBH.Fn(schBH.Bill_RunDateFrom, False)) = dateBillFrom
-        dr(schBH.Fn(schBH.Bill_RunDateTo, False)) = dateBillTo
+        dr(schBH.Fn(BilledHistory.Fields.GUID, False)) = Guid.NewGuid
+        dr(schBH.Fn(BilledHistory.Fields.Bill_From_Date, False)) = dateBillFrom
+        dr(schBH.Fn(BilledHistory.Fields.Bill_To_Date, False)) = dateBillTo
         ' The completion date is set 15 days after the period end.
-        dr(schBH.Fn(schBH.Bill_Completed, False)) = DateAdd(DateInterval.Day, 15, dateBillTo)
+        dr(schBH.Fn(BilledHistory.Fields.Completion_Time, False)) = DateAdd(DateInterval.Day, 15, dateBillTo)
         ' The fiscal year rolls over in month 10: a period ending in month 10, 11 or 12 of
         ' year N gets fiscal year N+1, and months 1 to 9 stay in year N.
         Dim fiscalYear As Integer = dateBillTo.Year
         If Not dateBillTo.Month < 10 Then fiscalYear += 1
 
         ' Stored as a four-digit string, so year 987 is written as "0987".
-        dr(schBH.Fn(schBH.Fiscal_Year, False)) = Format(fiscalYear, "0000")
-        dr(schBH.Fn(schBH.Create_DateTime, False)) = Now
+        dr(schBH.Fn(BilledHistory.Fields.Fiscal_Year, False)) = Format(fiscalYear, "0000")
+        dr(schBH.Fn(BilledHistory.Fields.UniqueCreatedDate, False)) = Now
 
         ' The new bill belongs to the account whose GUID the caller passed in.
-        dr(schBH.Fn(schBH.Account_GUID, False)) = p_modelState.HashTable("GUID")
+        dr(schBH.Fn(BilledHistory.Fields.BillingAccountGUID, False)) = p_modelState.HashTable("GUID")
 
         newDS.Tables(0).Rows.Add(dr)
     End Sub
@@ -423,9 +423,9 @@ Partial Friend Class BillExecution
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Payment.ToString, "Funding")
             End If
 
-            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeMissionFundedCharge.ToString, "Mission Funded One-Time Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.RecurringMissionFundedCharge.ToString, "Mission Funded Recurring Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.CallMissionFundedCharge.ToString, "Mission Funded Call Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Mission_Funded_OneTime_Charge.ToString, "Mission Funded One-Time Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge.ToString, "Mission Funded Recurring Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Mission_Funded_Call_Charge.ToString, "Mission Funded Call Charge")
         End If
 
     End Sub
@@ -444,15 +444,15 @@ Partial Friend Class BillExecution
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Total_Call_Charge.ToString, "Reimbursable Call Charge")
                 SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Payment.ToString, "Funding")
             End If
-            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.OneTimeMissionFundedCharge.ToString, "Mission Funded One-Time Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.RecurringMissionFundedCharge.ToString, "Mission Funded Recurring Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.CallMissionFundedCharge.ToString, "Mission Funded Call Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Mission_Funded_OneTime_Charge.ToString, "Mission Funded One-Time Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge.ToString, "Mission Funded Recurring Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.BilledHistory.Fields.Mission_Funded_Call_Charge.ToString, "Mission Funded Call Charge")
         End If
     End Sub
 
     Private Sub Do_ListSummary(ByVal p_modelState As ModelState)
         ' The newest billing periods are listed first.
-        MyBase.DoList(p_modelState, "BillExecution.List.Summary", Nothing, " ORDER BY " & View.PortalBillCombinedSummary.Fields.BillRunDateFrom.ToString & " DESC," & View.PortalBillCombinedSummary.Fields.BillRunDateTo.ToString & " DESC")
+        MyBase.DoList(p_modelState, "BillExecution.List.Summary", Nothing, " ORDER BY " & View.PortalBillCombinedSummary.Fields.Bill_From_Date.ToString & " DESC," & View.PortalBillCombinedSummary.Fields.Bill_To_Date.ToString & " DESC")
 
         Dim acctType0consts As Schema.BillingAccount.Account_Type
         If p_modelState.HashTable.Contains("AccountType") Then

@@ -29,9 +29,9 @@ Partial Friend Class BillExecution
                 SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Total_Call_Charge.ToString, "Reimbursable Charges")
             End If
             ' The mission-funded captions apply to every account type.
-            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledMissionOneTimeCharges.ToString, "Mission Funded One-Time Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledMissionRecurringCharges.ToString, "Mission Funded Recurring Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.BilledMissionUsageCharges.ToString, "Mission Funded Call Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_OneTime_Charge.ToString, "Mission Funded One-Time Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_Recurring_Charge.ToString, "Mission Funded Recurring Charge")
+            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_Call_Charge.ToString, "Mission Funded Call Charge")
             SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.TotalDepartmentCharges.ToString, "Mission Funded Charges")
         End If
     End Sub
@@ -90,7 +90,7 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID, True))
 
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.FK_BillingConsolidationGUID, True))
+        builder.AddRawSQLText(tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID, True))
 
         builder.AddCommaToSQLText()
         ' Aliased as "BillingAccountGUID" so it does not clash with the other GUID columns in
@@ -106,7 +106,7 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(" FROM ")
         ' Certified bills join to billed history only through the association table. A bill
         ' with no association row is not returned.
-        builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(view.ViewName, view.Fn(Schema.View.BillingCertifiedBillsList.Fields.GUID), tableBilledHistoryCertifyAssoc.TableName, tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.FK_BillingConsolidationGUID, False), True, Nothing, False))
+        builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(view.ViewName, view.Fn(Schema.View.BillingCertifiedBillsList.Fields.GUID), tableBilledHistoryCertifyAssoc.TableName, tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID, False), True, Nothing, False))
         builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(tableBilledHistoryCertifyAssoc.TableName, tableBilledHistoryCertifyAssoc.Fn(Schema.BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID, False), tableBilledHistory.TableName, tableBilledHistory.Fn(Schema.BilledHistory.Fields.GUID, False), False, Nothing, False))
         builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(tableBilledHistory.TableName, tableBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, False), tableBillingAccount.TableName, tableBillingAccount.Fn(Schema.BillingAccount.Fields.GUID, False), False, Nothing, False))
 

@@ -253,10 +253,10 @@ Partial Friend Class BillExecution
         Dim deliveryPreference As String
         Dim lastDeliveryAttempt As String
 
-        fldMail = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliverPreference_Mail)
-        fldEmail = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliverPreference_Email)
+        fldMail = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Mail_Delivery_Preference)
+        fldEmail = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.EMail_Delivery_Preference)
         fldFolder = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliverPreference_Folder)
-        lastDistributionAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.LastDistributionAttempt)
+        lastDistributionAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Last_Delivery_Attempt_Date)
         lastBillToDate = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Bill_To_Date)
         deliveryPreference = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliveryPreference)
         lastDeliveryAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Last_Delivery_Attempt_Date)
@@ -264,18 +264,18 @@ Partial Friend Class BillExecution
         ' A row matches when it already has a last delivery attempt date. When folder delivery
         ' is off, a row also matches when neither its mail nor its email preference is "do not
         ' send".
-        Dim grpOr As New Group(SearchOperator.OperatorOR)
+        Dim grpOr As New Group(SearchOperator.OR)
         grpOr.AddItemToSearch(New Item(lastDeliveryAttempt, " IS NOT ", DBNull.Value, DbType.Date))
 
         If settings.DistributeBillsToFolder = False Then
-            Dim grpAnd As New Group(SearchOperator.OperatorAnd)
+            Dim grpAnd As New Group(SearchOperator.AND)
             grpAnd.AddItemToSearch(New Item(fldMail, "<>", CByte(Schema.BillingAccount.DeliveryOption.Do_Not_Send_the_Bill), DbType.Byte))
             grpAnd.AddItemToSearch(New Item(fldEmail, "<>", CByte(Schema.BillingAccount.DeliveryOption.Do_Not_Send_the_Bill), DbType.Byte))
             grpOr.AddGroupToSearch(grpAnd)
         End If
 
         ' Sorted by billing account code; Fn with False gives the unqualified column name.
-        dataReturned = MyBase.DoSelectWithoutDisplay(helpDeliver.ViewName, grpOr, False, String.Format("order by {0}", helpDeliver.Fn(View.BillsByDeliveryMethod.Fields.BillingAccountCode, False)))
+        dataReturned = MyBase.DoSelectWithoutDisplay(helpDeliver.ViewName, grpOr, False, String.Format("order by {0}", helpDeliver.Fn(View.BillsByDeliveryMethod.Fields.Account_Number, False)))
 
         ' A null table and an empty table both return Nothing, and the caller treats that as
         ' nothing to deliver.

@@ -480,7 +480,7 @@ Partial Class BillExecution
         Dim schema As New Common.Schema.View.BillsByFolder
         'Get folders for bills to delete
         Dim maxDateAllowed = DeliverBill_GetOldestAllowedBillToDate(settings, accountType)
-        processManager.UpdateMessage("Deleting bill folders for billing periods before " & maxDateAllowed.ToShortDateString, DTO.Table.ServiceManagerLogging.NotificationLevel.BILLING_SUMMARY)
+        processManager.UpdateMessage("Deleting bill folders for billing periods before " & maxDateAllowed.ToShortDateString, DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
         processManager.UpdateTotalRecordsToProcess(-1)
         Dim smBills As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         ' The comparison is strictly less than, so a bill whose BillToDate equals the cutoff is
@@ -551,7 +551,7 @@ Partial Class BillExecution
         Next rowFolder
 
         'Delete Billing Folder Assoc
-        processManager.UpdateMessage("Deleting references to deleted bill folders for billing periods before " & maxDateAllowed.ToShortDateString, DTO.Table.ServiceManagerLogging.NotificationLevel.BILLING_SUMMARY)
+        processManager.UpdateMessage("Deleting references to deleted bill folders for billing periods before " & maxDateAllowed.ToShortDateString, DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
         processManager.UpdateTotalRecordsToProcess(lstBilledHistoryAccountFolderAssoc.Count)
         Dim daoManager = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing)
         ' One open connection serves every delete of the association records.

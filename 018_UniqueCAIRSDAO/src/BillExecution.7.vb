@@ -29,7 +29,7 @@ Partial Friend Class BillExecution
             ByVal processManager As Helpers.DAOCore.Log.ServiceLogHelper _
     )
 
-        processManager.UpdateMessage("Deleting associations to billing folders where the account is already deleted.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detail)
+        processManager.UpdateMessage("Deleting associations to billing folders where the account is already deleted.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
         ' A single set-based delete, so there is no per-row progress to report.
         processManager.UpdateTotalRecordsToProcess(0)
 
@@ -271,7 +271,7 @@ Partial Friend Class BillExecution
             row = dt.Rows(0)
         Else
             row = dt.NewRow
-            row.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.BilledToFolderAssocGUID)) = Guid.NewGuid
+            row.Item(schFolder.Fn(BilledHistoryFolderAssoc.Fields.GUID)) = Guid.NewGuid
             row.Item(fnBilledHistoryGUID) = billedHistoryGUID
             row.Item(fnBillingAccountGUID) = billingAccountGUID
             ' The FolderGUID column stores the generated folder name, not a GUID, and that text is
@@ -369,7 +369,7 @@ Partial Friend Class BillExecution
         End If
 
         'Find the Specific Bill for the given GUID for this bill.
-        Dim sFilter As New Search.Item(schBillsByDeliveryMethod.Fn(View.BillsByDeliveryMethod.Fields.BillID), "=", billGUID, DbType.Guid)
+        Dim sFilter As New Search.Item(schBillsByDeliveryMethod.Fn(View.BillsByDeliveryMethod.Fields.BilledHistoryGUID), "=", billGUID, DbType.Guid)
         Dim dt As DataTable = MyBase.DoSelectWithoutDisplay(schBillsByDeliveryMethod.ViewName, sFilter, True, Nothing, 0, "*", Nothing, False)
 
         'N.B. Even if we are previewing an Overlay, the bill record must exist, because there is no overlay by itself (It belongs to a bill export).
@@ -470,7 +470,7 @@ Partial Friend Class BillExecution
         Dim schEntry As New BilledHistoryCertifyAssoc
         ' A single certification ID is read for this history. All certified-bill rows under that
         ' certification are then removed.
-        Dim guidCertifyID As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(schEntry.TableName, schEntry.Fn(BilledHistoryCertifyAssoc.Fields.CertifyID), historyGuid, schEntry.Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID), False))
+        Dim guidCertifyID As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(schEntry.TableName, schEntry.Fn(BilledHistoryCertifyAssoc.Fields.BillCertifyGUID), historyGuid, schEntry.Fn(BilledHistoryCertifyAssoc.Fields.BilledHistoryGUID), False))
         If guidCertifyID <> Guid.Empty Then
             DeleteRecordsMatchingSearch("BillingCertifiedBills", _
                     New Utilities.Search.Item(Schema.BillingCertifiedBills.Fields.CertifyID.ToString, "=", guidCertifyID, DbType.Guid), daoHelp)
@@ -504,8 +504,8 @@ Partial Friend Class BillExecution
         If IsDataTableWithRows(dt) Then
             Dim ro As DataRow = dt.Rows(0)
             Dim statusFN As String = schBillingCycleHistory.Fn(Schema.BillingCycleHistory.Fields.Status)
-            If CByte(ro.Item(statusFN)) = Unique.Utilities.Billing.RunStats.Billed Then
-                ro.Item(statusFN) = CByte(Unique.Utilities.Billing.RunStats.RolledBack)
+            If CByte(ro.Item(statusFN)) = Schema.BillingCycleHistory.Status.Completed Then
+                ro.Item(statusFN) = CByte(Schema.BillingCycleHistory.Status.RolledBack)
                 MyBase.DoUpdateWithoutDisplay(dt, Nothing)
             End If
         End If
@@ -521,7 +521,7 @@ Partial Friend Class BillExecution
             ' StartDate and EndDate must be present and convertible to dates, or CDate throws.
             rollbackRequest.StartDate = CDate(p_ModelState.HashTable(sch.FnStartDate(False)))
             rollbackRequest.EndDate = CDate(p_ModelState.HashTable(sch.FnEndDate(False)))
-            rollbackRequest.Status = Unique.Utilities.Billing.RequestStatus.Requested
+            rollbackRequest.Status = DTO.Table.BillingRollbackRequest.RollbackStatus.InQue
             rollbackRequest.RollbackDate = System.DateTime.Now
             schelp.Insert(rollbackRequest)
             ' The new request GUID is handed back to the caller through the GUID key.

@@ -27,8 +27,8 @@ Partial Friend Class BillExecution
         Dim fnAccountType As String = schRequest.Fn(BillingRollbackRequest.Fields.Account_Type)
         Dim startDate, endDate As Date
         Dim accountType As Byte?
-        Dim status As BillingRollbackRequest.RollbackStatus
-        Dim srchItem As New Utilities.Search.Item(schRequest.Fn(BillingRollbackRequest.Fields.Status), "<>", BillingRollbackRequest.RollbackStatus.Complete, DbType.Byte)
+        Dim status As DTO.Table.BillingRollbackRequest.RollbackStatus
+        Dim srchItem As New Utilities.Search.Item(schRequest.Fn(BillingRollbackRequest.Fields.Status), "<>", DTO.Table.BillingRollbackRequest.RollbackStatus.Complete, DbType.Byte)
         Dim dtRequests As DataTable = MyBase.DoSelectWithoutDisplay(schRequest.TableName, srchItem, True, Nothing, 0, "*", Nothing, False)
         If dtRequests Is Nothing OrElse Not dtRequests.Rows.Count > 0 Then Return
 
@@ -39,22 +39,22 @@ Partial Friend Class BillExecution
             ' request do not carry over.
             p_ModelState.HashTable.Clear()
             accountType = CByte(drRequest(fnAccountType))
-            status = CType(CByte(drRequest(schRequest.Fn(BillingRollbackRequest.Fields.Status))), BillingRollbackRequest.RollbackStatus)
-            If status = BillingRollbackRequest.RollbackStatus.Pending Then
+            status = CType(CByte(drRequest(schRequest.Fn(BillingRollbackRequest.Fields.Status))), DTO.Table.BillingRollbackRequest.RollbackStatus)
+            If status = DTO.Table.BillingRollbackRequest.RollbackStatus.InQue Then
                 startDate = CDate(drRequest(fnStartDate))
                 endDate = CDate(drRequest(fnEndDate))
                 m_RollbackGUID = Utilities.GuidHelper.ObjectToGuid(drRequest(schRequest.Fn(BillingRollbackRequest.Fields.GUID)))
                 If accountType.HasValue Then p_ModelState.HashTable(fnAccountType) = accountType
 
                 srch = New Utilities.Search.Group
-                srch.AddItemToSearch(New Utilities.Search.Item(schHistory.Fn(BilledHistory.Fields.BillStartDate), "=", startDate, DbType.Date))
-                srch.AddItemToSearch(New Utilities.Search.Item(schHistory.Fn(BilledHistory.Fields.BillEndDate), "=", endDate, DbType.Date))
+                srch.AddItemToSearch(New Utilities.Search.Item(schHistory.Fn(BilledHistory.Fields.Bill_From_Date), "=", startDate, DbType.Date))
+                srch.AddItemToSearch(New Utilities.Search.Item(schHistory.Fn(BilledHistory.Fields.Bill_To_Date), "=", endDate, DbType.Date))
                 p_ModelState.HashTable("SearchController_SearchGroup") = srch
 
                 ' The request is saved as InProgress before the rollback runs. If
                 ' DoRollbackBySearch throws, the request stays InProgress, and the Pending
                 ' check below will not pick it up again on a later run.
-                drRequest(schRequest.Fn(BillingRollbackRequest.Fields.Status)) = BillingRollbackRequest.RollbackStatus.InProgress
+                drRequest(schRequest.Fn(BillingRollbackRequest.Fields.Status)) = DTO.Table.BillingRollbackRequest.RollbackStatus.InProcess
                 MyBase.DoUpdateWithoutDisplay(dtRequests, Nothing)
                 DoRollbackBySearch(p_ModelState)
             End If
@@ -145,17 +145,17 @@ Partial Friend Class BillExecution
             Dim schRequest As New BillingRollbackRequest
             Dim srchItem As New Utilities.Search.Item(schRequest.Fn(BillingRollbackRequest.Fields.GUID), "=", m_RollbackGUID, DbType.Guid)
             Dim dtRequest As DataTable = MyBase.DoSelectWithoutDisplay(schRequest.TableName, srchItem, True, Nothing, 0, "*", Nothing, False)
-            Dim status As BillingRollbackRequest.RollbackStatus
+            Dim status As DTO.Table.BillingRollbackRequest.RollbackStatus
             ' Only errors make the request Failed. Bills counted as not allowed still give
             ' Complete.
             If totalFailed > 0 Then
-                status = BillingRollbackRequest.RollbackStatus.Failed
+                status = DTO.Table.BillingRollbackRequest.RollbackStatus.Failed
             Else
-                status = BillingRollbackRequest.RollbackStatus.Complete
+                status = DTO.Table.BillingRollbackRequest.RollbackStatus.Complete
             End If
             ' Assumes the request row with m_RollbackGUID still exists. Rows(0) throws if it
             ' does not.
-            dtRequest.Rows(0)(schRequest.Fn(BillingRollbackRequest.Fields.ResultMessage)) = message
+            dtRequest.Rows(0)(schRequest.Fn(BillingRollbackRequest.Fields.Error_Message)) = message
             dtRequest.Rows(0)(schRequest.Fn(BillingRollbackRequest.Fields.Status)) = status
             MyBase.DoUpdateWithoutDisplay(dtRequest, Nothing)
         End If
@@ -308,17 +308,17 @@ Partial Friend Class BillExecution
         Dim schManageAcct As New Schema.AccountStatusManagement
         Dim dtStatusChanges As DataTable = ExecuteTotalBill_BillAccountsByType__GetAccountStatusChanges(bacGuid, schManageAcct)
 
-        If processManager IsNot Nothing Then processManager.UpdateMessage("Determining next bill to run.", ServiceManagerLogging.NotificationLevel.Detail)
+        If processManager IsNot Nothing Then processManager.UpdateMessage("Determining next bill to run.", ServiceManagerLogging.NotificationLevel.Detailed)
         Dim drNextBill As DataRow = cycleHelper.GetNextBillHistoryToRun(bacGuid, schHistory, dtLastBill, schManageAcct, dtStatusChanges)
         dtLastBill.Dispose()
         dtStatusChanges.Dispose()
 
         If drNextBill Is Nothing Then
-            If processManager IsNot Nothing Then processManager.UpdateMessage("There is no bill to run for this account.", ServiceManagerLogging.NotificationLevel.Detail)
+            If processManager IsNot Nothing Then processManager.UpdateMessage("There is no bill to run for this account.", ServiceManagerLogging.NotificationLevel.Detailed)
         Else
             Using msInsert As New Utilities.ModelState("BillExecution.INSERT")
                 Dim accountNumber As String = GetAccountNUmber(bacGuid)
-                If processManager IsNot Nothing Then processManager.UpdateMessage(String.Format("Creating new bill for account {0}.", accountNumber), ServiceManagerLogging.NotificationLevel.Detail)
+                If processManager IsNot Nothing Then processManager.UpdateMessage(String.Format("Creating new bill for account {0}.", accountNumber), ServiceManagerLogging.NotificationLevel.Detailed)
 
                 msInsert.HashTable("GUID") = bacGuid
                 Dim dsBill As New DataSet
@@ -409,10 +409,10 @@ Partial Friend Class BillExecution
             ' date has passed. Must run before InitializeBilling, which reuses
             ' m_dtCycleHistory and would fail if it were still Nothing.
             Dim srch As New Utilities.Search.Group
-            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillType), "=", CByte(AccountType), DbType.Byte))
-            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillCycleState), "=", CByte(0), DbType.Byte))
-            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.StartDate), "<=", Now, DbType.Date))
-            m_dtCycleHistory = myDAO.DoSelectWithoutDisplay(m_schHistory.TableName, srch, True, " ORDER BY " & m_schHistory.Fn(Schema.BillingCycleHistory.Fields.StartDate), 1, "*", Nothing, False, False)
+            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Account_Type), "=", CByte(AccountType), DbType.Byte))
+            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Status), "=", CByte(0), DbType.Byte))
+            srch.AddItemToSearch(New Utilities.Search.Item(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Requested_Start_Time), "<=", Now, DbType.Date))
+            m_dtCycleHistory = myDAO.DoSelectWithoutDisplay(m_schHistory.TableName, srch, True, " ORDER BY " & m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Requested_Start_Time), 1, "*", Nothing, False, False)
             ' The column ordinal is available even when no row matched, because the table
             ' still carries the schema.
             m_posPercentComplete = m_dtCycleHistory.Columns(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Percentage_Completed)).Ordinal
@@ -426,14 +426,14 @@ Partial Friend Class BillExecution
             Else
                 m_drCycleHistory = m_dtCycleHistory.NewRow
                 m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.GUID)) = Guid.NewGuid
-                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillType)) = AccountType
-                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.StartDate)) = Now
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Account_Type)) = AccountType
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Requested_Start_Time)) = Now
                 m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.AccountGroups)) = CByte(1)
             End If
 
             ' State 1 marks the cycle as started, so LoadManualRequest, which only matches
             ' state 0, will not pick it up again.
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BillCycleState)) = CByte(1)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Status)) = CByte(1)
             m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.LastUpdated)) = Now
 
             ' A newly built row stays Detached until it is added. A loaded row is already in
@@ -451,7 +451,7 @@ Partial Friend Class BillExecution
             If rollbackSuccessCount > 0 Then
                 ' Overwrites the total rather than adding to it, and is left as is when
                 ' nothing was rolled back.
-                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TotalRolledBack)) = rollbackSuccessCount
+                m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Incomplete_Bills_Rolled_Back)) = rollbackSuccessCount
                 SaveChanges()
             End If
         End Sub
@@ -476,7 +476,7 @@ Partial Friend Class BillExecution
         End Function
 
         Public Sub IncTotalClosedOrSuspended()
-            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TotalSuspended))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Closed_Or_Suspended_Accounts_Not_Billed))
         End Sub
 
         Public Sub IncTotalUnassignedAccounts()
@@ -484,7 +484,7 @@ Partial Friend Class BillExecution
         End Sub
 
         Public Sub IncTotalUpToDate()
-            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TotalUpToDate))
+            IncAnyTotalField(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Accounts_Already_Current))
         End Sub
 
         Public Sub IncTotalFailed()

@@ -36,7 +36,7 @@ Partial Friend Class BillExecution
         ''' </summary>
         ''' <param name="totalAccounts">The total accounts.</param>
         Public Sub SetTotalAccountsCount(ByVal totalAccounts As Integer)
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TOTAL_ACCOUNTS, False)) = totalAccounts
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Accounts_In_Cycle, False)) = totalAccounts
             Me.SaveChanges()
         End Sub
 
@@ -61,7 +61,7 @@ Partial Friend Class BillExecution
         Private Sub UpdateProgressStatus(ByVal percentComplete As Single, ByVal billsCreated As Integer)
             'Bound to the bill cycle execution progress indicator.
             m_drCycleHistory(m_posPercentComplete) = percentComplete
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILLS_CREATED, False)) = billsCreated
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Succeeded, False)) = billsCreated
             SaveChanges()
 
         End Sub
@@ -69,10 +69,10 @@ Partial Friend Class BillExecution
         Public Sub CompleteBilling()
             'Bound to the bill cycle execution progress indicator.
             m_drCycleHistory(m_posPercentComplete) = 100
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(BillingCycleStatus.Completed)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Status, False)) = CByte(Schema.BillingCycleHistory.Status.Completed)
             ' On completion the created count is forced to the total account count, whatever
             ' the last progress update recorded.
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILLS_CREATED, False)) = m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.TOTAL_ACCOUNTS, False))
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Succeeded, False)) = m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Accounts_In_Cycle, False))
             Me.SaveChanges()
 
             'Verify there are no incomplete bills for this cycle.
@@ -93,19 +93,19 @@ Partial Friend Class BillExecution
         End Sub
 
         Public Sub Partially_CompleteBilling(ByVal currentNum As Integer, ByVal totalNum As Integer)
-            Dim StatusNum As BillingCycleStatus = BillingCycleStatus.Partially_Complete
+            Dim StatusNum As Schema.BillingCycleHistory.Status = Schema.BillingCycleHistory.Status.Partially_Complete
             m_drCycleHistory(m_posPercentComplete) = CSng(currentNum / totalNum * 100.0)
 
             'Update the status by setting partially complete '
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(StatusNum)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Status, False)) = CByte(StatusNum)
 
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILLS_CREATED, False)) = currentNum
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Succeeded, False)) = currentNum
             Me.SaveChanges()
         End Sub
 
         Public Sub FailedBilling(ByVal bacGuid As Guid, ByVal failedOnAccountNumber As String, ByVal errorMessage As String, ByVal technicalDetails As String)
             'Set the status to failed.
-            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.BILL_CYCLE_STATUS, False)) = CByte(BillingCycleStatus.Failed)
+            m_drCycleHistory(m_schHistory.Fn(Schema.BillingCycleHistory.Fields.Status, False)) = CByte(Schema.BillingCycleHistory.Status.Failed)
             ' The Failed status is saved on its own before the account details, so it is
             ' stored even if the later save or the log entry fails.
             Me.SaveChanges()
@@ -171,7 +171,7 @@ Partial Friend Class BillExecution
 
             'creat a new filed account for billing cycle.
             Dim schAccount As New BillingCycleHistoryFailedAccount()
-            Dim dtAccount As DataTable = Utility.GetDataTableFromSchema(schAccount, False, False)
+            Dim dtAccount As DataTable = Schema.Helpers.Utility.GetDataTableFromSchema(schAccount, False, False)
             Dim drNewRow = dtAccount.NewRow()
             drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.BillingCycleHistoryGUID, False)) = historyGuid
             drNewRow(schAccount.Fn(BillingCycleHistoryFailedAccount.Fields.BillingAccountGUID, False)) = bacGuid
@@ -204,7 +204,7 @@ Partial Friend Class BillExecution
         ''' it twice for the same bill inserts two rows.
         ''' </summary>
         Public Sub AddBilledHistoryToCycle(ByVal billedHistoryGuid As Guid)
-            Dim dtHistory As DataTable = Utility.GetDataTableFromSchema(m_schDetail, False, False)
+            Dim dtHistory As DataTable = Schema.Helpers.Utility.GetDataTableFromSchema(m_schDetail, False, False)
             Dim drRowForHistory As DataRow = dtHistory.NewRow()
             drRowForHistory(m_schDetail.Fn(BillingCycleHistoryDetail.Fields.BilledHistoryGUID, False)) = billedHistoryGuid
             drRowForHistory(m_schDetail.Fn(BillingCycleHistoryDetail.Fields.BillingCycleHistoryGUID, False)) = Me.BillingCycleHistoryGuid
@@ -447,9 +447,9 @@ Partial Friend Class BillExecution
             ' Writes only at Debug_Level_3, as "header,method,info". With the empty arguments
             ' used below this becomes, for example, "ExecuteBill_Payments,,".
             If Not Me.m_processManager Is Nothing Then
-                If Me.m_processManager.NotificationLevel = ServiceManagerLogging.NotificationLevel.Debug_Level_3 Then
+                If Me.m_processManager.NotificationLevel = ServiceManagerLogging.NotificationLevel.Diagnostic Then
                     ' message format: MyMessageHeader,MehodName,InfoNeeded
-                    Me.m_processManager.UpdateMessage(message & "," & methodName & "," & additionalInfo, ServiceManagerLogging.NotificationLevel.Debug_Level_3)
+                    Me.m_processManager.UpdateMessage(message & "," & methodName & "," & additionalInfo, ServiceManagerLogging.NotificationLevel.Diagnostic)
                 End If
             End If
         End Sub
@@ -487,7 +487,7 @@ Partial Friend Class BillExecution
         End Function
 
         Private Sub ExecuteBill_Adjustments_Standard(ByVal newBillRecord As BillExecution.BillHistoryRecord)
-            If Me.m_processManager IsNot Nothing Then Me.m_processManager.UpdateMessage("Looking for and applying adjustments.", ServiceManagerLogging.NotificationLevel.Debug_Level_2)
+            If Me.m_processManager IsNot Nothing Then Me.m_processManager.UpdateMessage("Looking for and applying adjustments.", ServiceManagerLogging.NotificationLevel.Detailed)
             Dim billingAccountGuid As Guid = newBillRecord.BillingAccountGUID
 
             'WARNING: WE SHOULD NOT BE USING LOW-LEVEL METHODS LIKE THESE IN UPPER LEVEL DAO OPERATIONS.
@@ -532,7 +532,7 @@ Partial Friend Class BillExecution
         End Sub
 
         Private Sub ExecuteBill_Payments(ByVal newBillRecord As BillExecution.BillHistoryRecord)
-            If Me.m_processManager IsNot Nothing Then Me.m_processManager.UpdateMessage("Looking for and applying payments.", ServiceManagerLogging.NotificationLevel.Debug_Level_2)
+            If Me.m_processManager IsNot Nothing Then Me.m_processManager.UpdateMessage("Looking for and applying payments.", ServiceManagerLogging.NotificationLevel.Detailed)
             Dim billingAccountGuid As Guid = newBillRecord.BillingAccountGUID
 
             'WARNING: WE SHOULD NOT BE USING LOW-LEVEL METHODS LIKE THESE IN UPPER LEVEL DAO OPERATIONS.

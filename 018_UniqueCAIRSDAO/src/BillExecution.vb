@@ -158,7 +158,7 @@ Partial Friend Class BillExecution
             sqlBuilder.AddRawSQLText(" FROM " & baSchema.TableName)
             sqlBuilder.AddRawSQLText(" WHERE ")
             ' Only set-type billed assignments are repaired. The item type is sent as Int16.
-            sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", ItemType.DIRECTORY_NUMBER_Set, DbType.Int16)
+            sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", ItemType.Number, DbType.Int16)
             sqlBuilder.AddRawSQLText(" AND (")
             sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number), " IS ", DBNull.Value, DbType.String)
             sqlBuilder.AddRawSQLText(" OR ")
@@ -260,7 +260,7 @@ Partial Friend Class BillExecution
             Dim result As Integer = cmd.RunRepair()
             ' For example, 5 added rows produce "5 billed assignment records were added for
             ' Call_Number".
-            AddMissingBilledHistoryRecords_UpdateReturnMessage(p_modelState, result.ToString & " billed assignment records were added for " & ItemType.Call_Number.ToString)
+            AddMissingBilledHistoryRecords_UpdateReturnMessage(p_modelState, result.ToString & " billed assignment records were added for " & ItemType.CallNumber.ToString)
         End Using
     End Sub
     ''' <summary>
@@ -334,7 +334,7 @@ Partial Friend Class BillExecution
         sqlBuilder.AddRawSQLText("SELECT ")
         sqlBuilder.AddRawSQLText(subscriberSchema.Fn(SubscriberMain.Fields.GUID, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(subscriberSchema.Fn(SubscriberMain.Fields.Subscriber_Name, True))
+        sqlBuilder.AddRawSQLText(subscriberSchema.Fn(SubscriberMain.Fields.Last_Name, True))
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(subscriberSchema.TableName, subscriberSchema.Fn(SubscriberMain.Fields.GUID), subscriberAssocSchema.TableName, subscriberAssocSchema.RecordGuidFieldName, True, Nothing))
         sqlBuilder.AddRawSQLText(" WHERE ")
@@ -342,7 +342,7 @@ Partial Friend Class BillExecution
 
         Using genCmd As DbCommand = sqlBuilder.BuildDbCommand(True)
             Dim genDT As DataTable = helperDAO.FillDataTable(genCmd, subscriberAssocSchema.TableName, False, False)
-            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, subscriberAssocSchema, genDT.Columns(subscriberSchema.Fn(SubscriberMain.Fields.Subscriber_Name, False)).Ordinal, genDT.Columns(subscriberSchema.Fn(SubscriberMain.Fields.GUID, False)).Ordinal, -1, -1)
+            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, subscriberAssocSchema, genDT.Columns(subscriberSchema.Fn(SubscriberMain.Fields.Last_Name, False)).Ordinal, genDT.Columns(subscriberSchema.Fn(SubscriberMain.Fields.GUID, False)).Ordinal, -1, -1)
         End Using
     End Sub
 
@@ -360,7 +360,7 @@ Partial Friend Class BillExecution
 		Dim daoBaseSettings = New DAOBaseHelper(New Actions.BillExecution, "Bill")
 
 		' Bill history rows are tied to their parent through Unit_GUID.
-		daoBaseSettings.ParentGuidFieldName = BilledHistory.Fields.Unit_GUID.ToString
+		daoBaseSettings.ParentGuidFieldName = BilledHistory.Fields.BillingAccountGUID.ToString
 		' Newest bill history records come first by default.
 		daoBaseSettings.PrimarySortField = BilledHistory.Fields.UniqueCreatedDate.ToString & " DESC"
 		daoBaseSettings.SourceSchema = New BilledHistory

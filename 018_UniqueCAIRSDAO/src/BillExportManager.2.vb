@@ -212,9 +212,9 @@ Partial Friend Class BillExecution
 
                 End If
 
-                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.M_OT_Cost), "[Total Mission Funded One Time Charges]"))
-                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.M_Recur_Cost), "[Total Mission Funded Recurring Charges]"))
-                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.M_Call_Cost), "[Total Mission Funded Call Charges]"))
+                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_One_Time_Charges), "[Total Mission Funded One Time Charges]"))
+                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_Recurring_Charges), "[Total Mission Funded Recurring Charges]"))
+                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_Call_Charges), "[Total Mission Funded Call Charges]"))
 
             Else
 
@@ -231,9 +231,9 @@ Partial Friend Class BillExecution
 
                 End If
 
-                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.M_OT_Cost), "Total Mission Funded One Time Charges"))
-                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.M_Recur_Cost), "Total Mission Funded Recurring Charges"))
-                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.M_Call_Cost), "Total Mission Funded Call Charges"))
+                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_One_Time_Charges), "Total Mission Funded One Time Charges"))
+                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_Recurring_Charges), "Total Mission Funded Recurring Charges"))
+                lstSelect.Add(DAODataCommand.SelectField.Create(fn.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_Call_Charges), "Total Mission Funded Call Charges"))
 
             End If
 

@@ -165,7 +165,7 @@ Friend Partial Class BillExecution
         End Function
 
         Private Function GetOverlayElementSearchItem(ByVal elementType As Schema.BillOverlay.ElementType, ByVal schOverlay As Schema.BillOverlay) As Search.Item
-            Dim sItem As New Search.Item(schOverlay.Fn(Schema.BillOverlay.Fields.Element, False), "=", elementType, DbType.Int16, "", Search.SimpleSqlFunctionType.None)
+            Dim sItem As New Search.Item(schOverlay.Fn(Schema.BillOverlay.Fields.Element_Type, False), "=", elementType, DbType.Int16, "", Search.SimpleSqlFunctionType.None)
 
             Return sItem
         End Function
@@ -175,12 +175,12 @@ Friend Partial Class BillExecution
         ''' Empty parts are dropped by AddTextLine, and the country is not printed.
         ''' </summary>
         Private Sub AddAddressToText(ByVal myText As Infragistics.Documents.Report.Text.IText, ByVal drAddress As DataRow, ByVal schAddress As Schema.Address)
-            AddTextLine(myText, drAddress(schAddress.Fn(Address.Fields.BuildingNumber, False)).ToString)
-            AddTextLine(myText, drAddress(schAddress.Fn(Address.Fields.Building, False)).ToString)
+            AddTextLine(myText, drAddress(schAddress.Fn(Schema.Address.Fields.BuildingNumber, False)).ToString)
+            AddTextLine(myText, drAddress(schAddress.Fn(Schema.Address.Fields.Building, False)).ToString)
 
-            Dim city As String = drAddress(schAddress.Fn(Address.Fields.City, False)).ToString
-            Dim state As String = drAddress(schAddress.Fn(Address.Fields.State, False)).ToString
-            Dim zip As String = drAddress(schAddress.Fn(Address.Fields.ZipCode, False)).ToString
+            Dim city As String = drAddress(schAddress.Fn(Schema.Address.Fields.City, False)).ToString
+            Dim state As String = drAddress(schAddress.Fn(Schema.Address.Fields.State, False)).ToString
+            Dim zip As String = drAddress(schAddress.Fn(Schema.Address.Fields.ZipCode, False)).ToString
             AddAddressToText_AddCityStateZip(myText, city, state, zip)
         End Sub
 
@@ -243,12 +243,12 @@ Friend Partial Class BillExecution
                 dtAddress = DirectCast(myModelStateTemp.HashTable("DataSet"), System.Data.DataSet).Tables(0)
 
                 Dim drAddress As DataRow = dtAddress.NewRow
-                Dim guidCol As String = schAddress.Fn(Address.Fields.GUID, False)
-                Dim addressGuid As String = schAddress.Fn(Address.Fields.Building, False)
-                Dim cityCol As String = schAddress.Fn(Address.Fields.City, False)
-                Dim stateCol As String = schAddress.Fn(Address.Fields.State, False)
-                Dim zipCodeCol As String = schAddress.Fn(Address.Fields.ZipCode, False)
-                Dim countryCol As String = schAddress.Fn(Address.Fields.CountryCode, False)
+                Dim guidCol As String = schAddress.Fn(Schema.Address.Fields.GUID, False)
+                Dim addressGuid As String = schAddress.Fn(Schema.Address.Fields.Building, False)
+                Dim cityCol As String = schAddress.Fn(Schema.Address.Fields.City, False)
+                Dim stateCol As String = schAddress.Fn(Schema.Address.Fields.State, False)
+                Dim zipCodeCol As String = schAddress.Fn(Schema.Address.Fields.ZipCode, False)
+                Dim countryCol As String = schAddress.Fn(Schema.Address.Fields.CountryCode, False)
 
                 drAddress.Item(guidCol) = System.Guid.Empty
                 drAddress.Item(addressGuid) = "1234 Earnest Hemingway Street"
@@ -276,7 +276,7 @@ Friend Partial Class BillExecution
                     End If
                     Return Nothing
                 Else
-                    dtAddress = m_daoBaseClass.DoSelectWithoutDisplay(schAddress.TableName, New Search.Item(schAddress.Fn(Address.Fields.GUID, False), "=", myaddressGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None), False, Nothing, 0, "*", Nothing, False)
+                    dtAddress = m_daoBaseClass.DoSelectWithoutDisplay(schAddress.TableName, New Search.Item(schAddress.Fn(Schema.Address.Fields.GUID, False), "=", myaddressGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None), False, Nothing, 0, "*", Nothing, False)
                     If Not IsDataTableWithRows(dtAddress) Then
                         ThrowAddressMustExistException()
                     End If

@@ -58,7 +58,7 @@ Partial Class BillExecution
                 ' Only the first row of the first table is read, and its Setting_Type value
                 ' goes through CBool. No row, a null, a non-boolean value or any failed
                 ' request all end in the Catch and yield False.
-                Return CBool(data.Tables(0).Rows.Item(0)(Schema.SystemSettings.Fields.Setting_Type.ToString))
+                Return CBool(data.Tables(0).Rows.Item(0)(Schema.SystemSettings.Fields.Setting_Value.ToString))
             Catch ex As Exception
                 Return False
             End Try
@@ -173,7 +173,7 @@ Partial Class BillExecution
         Friend Function GetReportData_SummaryByExtension(showSeparateCallTypes As Boolean) As Common.ExportBase.DatasetExportObject
             Dim report As Common.ExportBase.DatasetExportObject
 
-            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Extension", DTO.Table.BillingReportTemplate.ReportSelection.ByExtension)
+            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Extension", DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Extension)
 
             Return report
         End Function
@@ -184,7 +184,7 @@ Partial Class BillExecution
         Friend Function GetReportData_SummaryByOrganization(showSeparateCallTypes As Boolean) As Common.ExportBase.DatasetExportObject
             Dim report As Common.ExportBase.DatasetExportObject
 
-            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Organization", DTO.Table.BillingReportTemplate.ReportSelection.ByOrganization)
+            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Organization", DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Organization)
 
             Return report
         End Function
@@ -195,7 +195,7 @@ Partial Class BillExecution
         Friend Function GetReportData_SummaryByOrgAndExtension(showSeparateCallTypes As Boolean) As Common.ExportBase.DatasetExportObject
             Dim report As Common.ExportBase.DatasetExportObject
 
-            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Org and Extension", DTO.Table.BillingReportTemplate.ReportSelection.ByOrganizationAndExtension)
+            report = GetReportData_SummaryByReportType(showSeparateCallTypes, "Summary by Org and Extension", DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Org_And_Extension)
 
             Return report
         End Function
@@ -347,8 +347,8 @@ Partial Class BillExecution
             Dim result As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
 
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBillingAcount.Fn(Schema.BillingAccount.Fields.Account_Number, True)))
-            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.BillingDate, True)))
-            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.DateDue, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Billed_Date, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Due_Date, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill, True)))
 
             ' Enterprise accounts label the three charge columns without the "Reimbursable"
@@ -356,22 +356,22 @@ Partial Class BillExecution
             ' between the bracketed and plain branches.
             If forSQL Then
                 If accountType = Schema.BillingAccount.Account_Type.Enterprise Then
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[One-Time Charge]"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Recurring Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_OneTime_Charge, True), "[One-Time Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Recurring_Charge, True), "[Recurring Charge]"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "[Call Charge]"))
                 Else
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "[Reimbursable One-Time Charge]"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "[Reimbursable Recurring Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_OneTime_Charge, True), "[Reimbursable One-Time Charge]"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Recurring_Charge, True), "[Reimbursable Recurring Charge]"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "[Reimbursable Call Charge]"))
                 End If
             Else
                 If accountType = Schema.BillingAccount.Account_Type.Enterprise Then
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "One-Time Charge"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Recurring Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_OneTime_Charge, True), "One-Time Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Recurring_Charge, True), "Recurring Charge"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "Call Charge"))
                 Else
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.OTCThisBill, True), "Reimbursable One-Time Charge"))
-                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.RCThisBill, True), "Reimbursable Recurring Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_OneTime_Charge, True), "Reimbursable One-Time Charge"))
+                    result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Recurring_Charge, True), "Reimbursable Recurring Charge"))
                     result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(mySchemaBilledHistory.Fn(BilledHistory.Fields.Total_Call_Charge, True), "Reimbursable Call Charge"))
                 End If
             End If
@@ -381,7 +381,7 @@ Partial Class BillExecution
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.VendorChargesDue, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxCallCredits, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.VendorCreditsDue, True)))
-            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.TotalBalanceForward, True)))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Previous_Balance, True)))
 
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_VendorCharges, True)))
             result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_AfterTaxVendorCredits, True)))

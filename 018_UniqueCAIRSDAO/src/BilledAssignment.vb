@@ -148,7 +148,7 @@ Public Class BilledAssignment
         cmdCB.AddRawSQLText(" AND ")
         cmdCB.AddSQLExpression(fldParentGUID, "=", SetBASGuid, DbType.Guid)
         cmdCB.AddRawSQLText(" AND ")
-        cmdCB.AddSQLExpression(fldType, "=", Unique.DTO.Table.BilledAssignment.ItemType.DirectoryLineTelephone, DbType.Byte)
+        cmdCB.AddSQLExpression(fldType, "=", Unique.DTO.Table.BilledAssignment.ItemType.Number, DbType.Byte)
 
         Dim cmd As DbCommand = cmdCB.BuildDbCommand(True)
         Dim ds As DataSet = dh.DB.ExecuteDataSet(cmd)
@@ -167,7 +167,7 @@ Public Class BilledAssignment
     End Sub
 
     Private Sub DoInsertBilledAssignmentDirectoryLine(ByVal parentGUID As Guid, ByVal assignmentName As String, ByVal delDate As Object)
-        DoInsertBilledAssignment(Guid.NewGuid, parentGUID, assignmentName, Unique.DTO.Table.BilledAssignment.ItemType.DirectoryLineTelephone, delDate)
+        DoInsertBilledAssignment(Guid.NewGuid, parentGUID, assignmentName, Unique.DTO.Table.BilledAssignment.ItemType.Number, delDate)
     End Sub
 
     ''' <summary>

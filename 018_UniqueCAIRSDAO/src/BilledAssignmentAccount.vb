@@ -389,12 +389,12 @@ Public Class BilledAssignmentAccount
 
         If p_modelState.HashTable("DBUtility_FixErrors") Then
             If p_modelState.HashTable("DBUtility_ReportOnFixedErrors") Then
-                scanBehavior = TryFixOverlappingAccountManagement.Behavior.ScanFixReportOnThingsFixed
+                scanBehavior = TryFixOverlappingAccountManagement.Behavior.FixIfInvalid_ReportOnAllErrors
             Else
-                scanBehavior = TryFixOverlappingAccountManagement.Behavior.ScanFix
+                scanBehavior = TryFixOverlappingAccountManagement.Behavior.FixIfInvalid_ReportIfCantFix
             End If
         Else
-            scanBehavior = TryFixOverlappingAccountManagement.Behavior.ScanOnly
+            scanBehavior = TryFixOverlappingAccountManagement.Behavior.ReportIfInvalid
         End If
 
         Dim man = DAOFactory.CreateGeneralDAOManager(Nothing)
@@ -701,7 +701,7 @@ Public Class BilledAssignmentAccount
         Select Case assnType
             Case DTO.Table.BilledAssignment.ItemType.SetMain
                 hide_subscriberGuid = True
-            Case DTO.Table.BilledAssignment.ItemType.NumberPlan
+            Case DTO.Table.BilledAssignment.ItemType.Number
                 hide_subscriberGuid = True
                 hide_orgGuid = True
         End Select
@@ -890,7 +890,7 @@ Public Class BilledAssignmentAccount
         booCmd.AddRawSQLText(" FROM " & schAccountList.ViewName)
         Dim groOrgSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         groOrgSearch.AddItemToSearch(New Utilities.Search.Item(schAccountList.Fn(View.BaseAccountConsolidation.Fields.GUID, False), "=", acctGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
-        Helpers.Utility.ModelHelper.AddDropdownFilterGuidHashSetToSearch(p_modelState, groOrgSearch, valueKey)
+        Common.Helpers.Utility.ModelHelper.AddDropdownFilterGuidHashSetToSearch(p_modelState, groOrgSearch, valueKey)
         booCmd.AddWhereClauseFromSearchGroup(groOrgSearch, True)
 
         booCmd.AddRawSQLText(" ORDER BY ")

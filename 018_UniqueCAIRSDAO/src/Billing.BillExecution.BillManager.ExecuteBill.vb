@@ -286,7 +286,7 @@ Partial Friend Class BillExecution
                                                                            ByVal accountReader As BillAccountReader,
                                                                            ByVal orgGuid As Guid, ByVal siteGuid As Guid, ByVal isReimbursable As Boolean, ByVal typeOfServiceOverride As Common.Helpers.DAOCore.Billing.TypeOfServiceAllRecordLoader.TypeOfServiceDTO)
             Dim SVBR As EquipmentServiceBilledRecurring
-            Dim cmd As Root.DAOCore.ICommandBuilder
+            Dim cmd As Root.DAOCore.IInsertCommandBuilder
 
             ' In balance-only mode no row is inserted, but the totals on the history record below
             ' are still added to.
@@ -421,11 +421,11 @@ Partial Friend Class BillExecution
                 cmd.AddRawSQLText(schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.CallTypeAutoBill))
                 cmd.AddFromClause()
 
-                cmd.AddInnerJoin(schGACT.TableName, schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.UCE_CallTypesID),
+                cmd.AddInnerJoin(schGACT.TableName, schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.CallTypeGUID),
                                  schCT.TableName, schCT.Fn(Common.Schema.UCE_CallTypes.Fields.UCE_CallTypesID), True, Nothing, False)
 
                 cmd.AddWhereClause()
-                cmd.AddSQLExpression(schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.BAC_ID), "=", BillingAccountGuid, DbType.Guid)
+                cmd.AddSQLExpression(schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID), "=", BillingAccountGuid, DbType.Guid)
 
                 Dim dt As DataTable
                 Using daoCmd As DbCommand = cmd.BuildDbCommand(True)
@@ -508,7 +508,7 @@ Partial Friend Class BillExecution
                 cmd.AddRawSQLText(tosColIsReimbursable)
                 cmd.AddFromClause()
 
-                cmd.AddInnerJoin(schBAC.TableName, schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.UCE_CallTypesID),
+                cmd.AddInnerJoin(schBAC.TableName, schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.CallTypeGUID),
                                  schCT.TableName, schCT.Fn(Common.Schema.UCE_CallTypes.Fields.UCE_CallTypesID),
                                  True, Nothing, False)
                 cmd.AddInnerJoin(schBAC.TableName, schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.TypeOfServiceGUID),
@@ -518,7 +518,7 @@ Partial Friend Class BillExecution
                 cmd.AddWhereClause()
                 ' Overrides are limited to this billing account. A row whose type of service is
                 ' not reimbursable removes the call type, even one added by the global list.
-                cmd.AddSQLExpression(schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.BAC_ID), "=", BillingAccountGuid, DbType.Guid)
+                cmd.AddSQLExpression(schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountGUID), "=", BillingAccountGuid, DbType.Guid)
 
                 Dim dt As DataTable
                 Using daoCmd As DbCommand = cmd.BuildDbCommand(True)

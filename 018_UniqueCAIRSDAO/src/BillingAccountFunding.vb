@@ -57,7 +57,7 @@ Public Class BillingAccountFunding
       Case "BillingAccountFunding.LIST.Summary"
         DoSummaryList(p_modelState)
       Case "BillingAccountFunding.LIST.PaymentSummary"
-        DoList(p_modelState, "BillingAccountFunding.List.Summary", Nothing, " Order By " & Common.Schema.View.BillingAccountFundingList.Fields.PaymentDate.ToString & " DESC")
+        DoList(p_modelState, "BillingAccountFunding.List.Summary", Nothing, " Order By " & Common.Schema.View.BillingAccountFundingList.Fields.Received_Date.ToString & " DESC")
       Case "BillingAccountFunding.LIST.ForBill"
         DoListForBill(p_modelState)
 
@@ -233,7 +233,7 @@ Public Class BillingAccountFunding
     If p_modelState.HashTable.Contains("Summary_GroupByField") Then
       groupFields = p_modelState.HashTable("Summary_GroupByField").ToString
     Else
-      groupFields = schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Account_Number) & "," & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentDate)
+      groupFields = schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Account_Number) & "," & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Received_Date)
     End If
 
     'the select fields list
@@ -266,14 +266,14 @@ Public Class BillingAccountFunding
 
   Private Sub DoListForBill(ByVal p_modelState As ModelState)
     Dim FundSchema As New Schema.View.BillingAccountFundingList
-    DoList(p_modelState, "BillingAccountFunding.List.ForBill", FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.BillingAccountGUID), " ORDER BY " & FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentDate))
+    DoList(p_modelState, "BillingAccountFunding.List.ForBill", FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.BillingAccountGUID), " ORDER BY " & FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Received_Date))
 
     Dim dsFunding As DataSet = p_modelState.HashTable.Item("DataSet")
     If Not ADOMod.IsDatasetWithRows(dsFunding) Then Return
 
     Dim atFunding As DataTable = dsFunding.Tables(0)
 
-    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.PaymentDate))) = DataFormat.DateOnly
+    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Received_Date))) = DataFormat.DateOnly
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Payment_Type))) = DataFormat.[Integer]
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.AmountPaid))) = DataFormat.DecimalData
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Net_Payment))) = DataFormat.DecimalData

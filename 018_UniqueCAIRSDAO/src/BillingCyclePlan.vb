@@ -33,7 +33,7 @@ Public Class BillingCyclePlan
 
         Dim schemaRef As New Common.Schema.BillingCyclePlan
 
-        Dim sisIsOfficial As String = schemaRef.Fn(Common.Schema.BillingCyclePlan.Fields.IsOfficial)
+        Dim sisIsOfficial As String = schemaRef.Fn(Common.Schema.BillingCyclePlan.Fields.Account_Type)
         Dim SearchItems As New Search.Item(sisIsOfficial, "=", CByte(oIsOfficial), DbType.Byte, "", SimpleSqlFunctionType.None)
 
         Dim dt As DataTable = BlCyPlDo.DoSelectWithoutDisplay( _

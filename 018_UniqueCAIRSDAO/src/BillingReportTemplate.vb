@@ -71,7 +71,7 @@ Public Class BillingReportTemplate
         Dim helper As New GenerateReportHelper(m_UserPrivs)
         ' The assignment action always builds the charge summary by extension, whatever the
         ' template selects.
-        helper.GenerateReport(p_modelState, DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByExtension)
+        helper.GenerateReport(p_modelState, DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Extension)
     End Sub
 
 #Region "Tabular Data Classes"
@@ -228,7 +228,7 @@ Public Class BillingReportTemplate
                             Case Schema.View.CallRecordList.Fields.Cost.ToString
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Number
 
-                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.OneTimeMissionCharge, False)
+                            Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Mission_Funded_OneTime_Charge, False)
                                 Properties.ColumnDataFormat(dCol) = Binding.ADONet.Properties.DataFormat.Currency
 
                             Case m_billHelper.SchemaRef.Fn(BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)
@@ -274,7 +274,7 @@ Public Class BillingReportTemplate
 
         Private Function BuildReport_AddSubTotalTable(dsResults As DataSet, dtFinalResults As DataTable) As DataTable
             ' The subtotal table is built only when the report detail level is Total.
-            If m_reportHelper.ReportDetail <> TableBase.BaseReportTemplate.ReportDetail.Total Then
+            If m_reportHelper.ReportDetail <> TableBase.BaseReportTemplate.ReportDetail.Total_Only Then
                 Return Nothing
             End If
 
@@ -321,35 +321,35 @@ Public Class BillingReportTemplate
             Dim reportSummary As New Helpers.Billing.BaseReportSummary(m_reportHelper.GetSummarySchema)
 
             Dim fnCharge As String = m_schBill.Fn(BilledHistory.Fields.Total_Call_Charge, False)
-            reportSummary.AddSummaryRow(m_drTotalCost, fnCharge, TableBase.BaseReportSummary.RowType.Detail, True)
+            reportSummary.AddSummaryRow(m_drTotalCost, fnCharge, TableBase.BaseReportSummary.RowType.Standard, True)
             reportSummary.UpdateSummaryTotalCount(m_drTotalCount, fnCharge)
             reportSummary.UpdateSummaryTotalMinutes(m_drTotalMinutes, fnCharge)
 
-            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.Total_Recurring_Charge, False), TableBase.BaseReportSummary.RowType.Detail, True)
-            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.Total_OneTime_Charge, False), TableBase.BaseReportSummary.RowType.Detail, True)
-            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.OtherCharge, False), TableBase.BaseReportSummary.RowType.Detail, True)
+            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.Total_Recurring_Charge, False), TableBase.BaseReportSummary.RowType.Standard, True)
+            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.Total_OneTime_Charge, False), TableBase.BaseReportSummary.RowType.Standard, True)
+            reportSummary.AddSummaryRow(m_drTotalCost, m_schBill.Fn(BilledHistory.Fields.OtherCharge, False), TableBase.BaseReportSummary.RowType.Standard, True)
 
             reportSummary.AddSummaryRow(m_drTotalCost, m_reportHelper.ReportField.FnTotalCharge, TableBase.BaseReportSummary.RowType.Total, True)
             ' Rows with an empty label are spacers.
-            reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Detail)
+            reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Standard)
 
             ' The spacer after the payment row is added only when a payment row was added,
             ' which requires a Payment column.
-            If reportSummary.AddSummaryRow(m_drTotalPayment, m_schBill.Fn(BilledHistory.Fields.Payment, False), TableBase.BaseReportSummary.RowType.Summary, True) Then
-                reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Detail)
+            If reportSummary.AddSummaryRow(m_drTotalPayment, m_schBill.Fn(BilledHistory.Fields.Payment, False), TableBase.BaseReportSummary.RowType.Bold, True) Then
+                reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Standard)
             End If
 
-            reportSummary.AddSummaryRow(m_drTotalCount, m_reportHelper.ReportField.FnTotalStatementCount, TableBase.BaseReportSummary.RowType.Detail, False)
+            reportSummary.AddSummaryRow(m_drTotalCount, m_reportHelper.ReportField.FnTotalStatementCount, TableBase.BaseReportSummary.RowType.Standard, False)
 
-            reportSummary.AddSummaryRow("Total Accounts", m_totalAccounts, TableBase.BaseReportSummary.RowType.Detail)
+            reportSummary.AddSummaryRow("Total Accounts", m_totalAccounts, TableBase.BaseReportSummary.RowType.Standard)
 
             Dim fnAccountNumber As String = m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.Account_Number, False)
 
-            reportSummary.AddSummaryRow(m_drAvgCostStatement, m_reportHelper.ReportField.FnTotalCharge, fnAccountNumber, TableBase.BaseReportSummary.RowType.Detail, True)
-            reportSummary.AddSummaryRow(m_drAvgCostAccount, m_reportHelper.ReportField.FnTotalCharge, fnAccountNumber, TableBase.BaseReportSummary.RowType.Detail, True)
+            reportSummary.AddSummaryRow(m_drAvgCostStatement, m_reportHelper.ReportField.FnTotalCharge, fnAccountNumber, TableBase.BaseReportSummary.RowType.Standard, True)
+            reportSummary.AddSummaryRow(m_drAvgCostAccount, m_reportHelper.ReportField.FnTotalCharge, fnAccountNumber, TableBase.BaseReportSummary.RowType.Standard, True)
 
-            reportSummary.AddSummaryRow(m_drAvgPaymentStatement, m_schBill.Fn(BilledHistory.Fields.Payment, False), fnAccountNumber, TableBase.BaseReportSummary.RowType.Detail, True)
-            reportSummary.AddSummaryRow(m_drAvgPaymentAccount, m_schBill.Fn(BilledHistory.Fields.Payment, False), fnAccountNumber, TableBase.BaseReportSummary.RowType.Detail, True)
+            reportSummary.AddSummaryRow(m_drAvgPaymentStatement, m_schBill.Fn(BilledHistory.Fields.Payment, False), fnAccountNumber, TableBase.BaseReportSummary.RowType.Standard, True)
+            reportSummary.AddSummaryRow(m_drAvgPaymentAccount, m_schBill.Fn(BilledHistory.Fields.Payment, False), fnAccountNumber, TableBase.BaseReportSummary.RowType.Standard, True)
 
             If m_reportHelper.ShowSeparateCallTypes Then
 
@@ -366,15 +366,15 @@ Public Class BillingReportTemplate
 
                         If isFirst = False Then
                             isFirst = True
-                            reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Detail)
-                            reportSummary.AddSummaryRow("Call Types", Nothing, TableBase.BaseReportSummary.RowType.Summary)
+                            reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Standard)
+                            reportSummary.AddSummaryRow("Call Types", Nothing, TableBase.BaseReportSummary.RowType.Bold)
                         End If
 
                         Dim fnTest As String = dc.ColumnName
 
                         ' When AddSummaryRow returns False, the count and minutes for that
                         ' type are skipped.
-                        If reportSummary.AddSummaryRow(m_drTotalCost, fnTest, TableBase.BaseReportSummary.RowType.Detail, True) = False Then
+                        If reportSummary.AddSummaryRow(m_drTotalCost, fnTest, TableBase.BaseReportSummary.RowType.Standard, True) = False Then
                             Continue For
                         End If
 
@@ -395,13 +395,13 @@ Public Class BillingReportTemplate
 
                         If isFirst = False Then
                             isFirst = True
-                            reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Detail)
-                            reportSummary.AddSummaryRow("Vendor Charges", Nothing, TableBase.BaseReportSummary.RowType.Summary)
+                            reportSummary.AddSummaryRow(String.Empty, Nothing, TableBase.BaseReportSummary.RowType.Standard)
+                            reportSummary.AddSummaryRow("Vendor Charges", Nothing, TableBase.BaseReportSummary.RowType.Bold)
                         End If
 
                         Dim fnTest As String = dc.ColumnName
 
-                        If reportSummary.AddSummaryRow(m_drTotalCost, fnTest, TableBase.BaseReportSummary.RowType.Detail, True) = False Then
+                        If reportSummary.AddSummaryRow(m_drTotalCost, fnTest, TableBase.BaseReportSummary.RowType.Standard, True) = False Then
                             Continue For
                         End If
 
@@ -577,7 +577,7 @@ Public Class BillingReportTemplate
         End Sub
 
         Private Sub FinalizeTotalAndAverageRows(dtResult As DataTable)
-            If m_reportHelper.ReportDetail = TableBase.BaseReportTemplate.ReportDetail.Total Then
+            If m_reportHelper.ReportDetail = TableBase.BaseReportTemplate.ReportDetail.Total_Only Then
                 ' This empty row separates the detail rows from the total rows. It has no
                 ' guid, so the subtotal table picks it up as well.
                 dtResult.Rows.Add(dtResult.NewRow)
@@ -750,7 +750,7 @@ Public Class BillingReportTemplate
             ' the call data has no such column, a warning is added and the organization is
             ' applied only through the account list. An empty organization guid means no
             ' direct filter.
-            If m_reportHelper.OrganizationLimitScope = DTO.Table.BillingReportTemplate.OrgLimitScope.LimitToOrgOnly Then
+            If m_reportHelper.OrganizationLimitScope = DTO.Table.BillingReportTemplate.OrgLimitScope.Selected_Organization_Only Then
                 If m_callHelper.HasOrgGuid = False Then
                     AddWarningToModelState(m_generateHelper.ReportModelState, "Note: Organization cannot be filtered to this level for this report type because organization is not included in this report.  Organization filter was applied only at the account level.")
                     Return False
@@ -1162,7 +1162,7 @@ Public Class BillingReportTemplate
             Dim dtm As Date = m_reportHelper.StartBillingEndDate
             Dim dtm2 As Date = m_reportHelper.EndBillingEndDate
 
-            Dim fnEndDate As String = m_schBill.Fn(Schema.BilledHistory.Fields.EndDate, False)
+            Dim fnEndDate As String = m_schBill.Fn(Schema.BilledHistory.Fields.Bill_To_Date, False)
             ' Both ends of the billing end-date range are inclusive.
             dateSearch.AddItemToSearch(New Unique.Utilities.Search.Item(fnEndDate, ">=", dtm, DbType.Date, "", SimpleSqlFunctionType.None))
             dateSearch.AddItemToSearch(New Unique.Utilities.Search.Item(fnEndDate, "<=", dtm2, DbType.Date, "", SimpleSqlFunctionType.None))
@@ -1498,7 +1498,7 @@ Public Class BillingReportTemplate
             Dim fnCall As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Call_Charge, False)
             Dim fnOther As String = m_schBill.Fn(Schema.BilledHistory.Fields.OtherCharge, False)
 
-            Dim otName As String = m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeMissionCharge, False)
+            Dim otName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_OneTime_Charge, False)
             Dim recName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)
             Dim callName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Call_Charge, False)
 
@@ -2411,7 +2411,7 @@ Public Class BillingReportTemplate
             Dim fnRecurring As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Recurring_Charge, False)
             Dim fnCall As String = m_schBill.Fn(Schema.BilledHistory.Fields.Total_Call_Charge, False)
 
-            Dim otName As String = m_schBill.Fn(Schema.BilledHistory.Fields.OneTimeMissionCharge, False)
+            Dim otName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_OneTime_Charge, False)
             Dim recName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Recurring_Charge, False)
             Dim callName As String = m_schBill.Fn(Schema.BilledHistory.Fields.Mission_Funded_Call_Charge, False)
 
@@ -2627,7 +2627,7 @@ Public Class BillingReportTemplate
         Private Sub UpdateOneTimeChargesForAccountDetail(passDetail As PassDetailData)
             UpdateChargesForAccountDetailBase(passDetail, m_dbCmdAssnOneTime,
                                               Schema.BilledHistory.Fields.Total_OneTime_Charge,
-                                              Schema.BilledHistory.Fields.OneTimeMissionCharge,
+                                              Schema.BilledHistory.Fields.Mission_Funded_OneTime_Charge,
                                               m_assnOneTimeHelper)
 
         End Sub
@@ -2877,7 +2877,7 @@ Public Class BillingReportTemplate
                 End If
             End If
 
-            If m_reportHelper.OrganizationLimitScope = DTO.Table.BillingReportTemplate.OrgLimitScope.LimitToOrgChildOrgAndBelow Then
+            If m_reportHelper.OrganizationLimitScope = DTO.Table.BillingReportTemplate.OrgLimitScope.Organization_And_Children Then
                 If m_reportHelper.OrganizationGUID <> Guid.Empty Then
                     passData.InitializeOrgHeirarchyIfNeeded(Me)
 
@@ -3210,7 +3210,7 @@ Public Class BillingReportTemplate
     Private Class GenerateReportHelper
         Private m_userPrivs As Common.Privileges
         Private m_reportModelState As ModelState
-        Private m_reportHelper As Schema.ReportTemplate
+        Private m_reportHelper As Helpers.Billing.ReportTemplate
 
         Friend Sub New(p_userPrivs As Common.Privileges)
             Me.m_userPrivs = p_userPrivs
@@ -3234,16 +3234,16 @@ Public Class BillingReportTemplate
             End Set
         End Property
 
-        Public Property ReportHelper As Schema.ReportTemplate
+        Public Property ReportHelper As Helpers.Billing.ReportTemplate
             Get
                 Return Me.m_reportHelper
             End Get
-            Private Set(value As Schema.ReportTemplate)
+            Private Set(value As Helpers.Billing.ReportTemplate)
                 Me.m_reportHelper = value
             End Set
         End Property
 
-        Private Function GetReportHelper(p_modelState As ModelState) As ReportTemplate
+        Private Function GetReportHelper(p_modelState As ModelState) As Helpers.Billing.ReportTemplate
             ' The template is read from the first row of the first table in the dataset stored
             ' under the template table name.
             Dim dsReport As DataSet = CType(p_modelState.HashTable(BillingReportTemplate.SchReport.TableName), DataSet)
@@ -3275,31 +3275,31 @@ Public Class BillingReportTemplate
         Private Function GetReportBase() As ReportBase
 
             Select Case m_reportHelper.ReportSelection
-                Case DTO.Table.BillingReportTemplate.ReportSelection.MainChargeSummary
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary
                     Return New ReportMainChargeSummary(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByExtension
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Extension
                     Return New ReportDetailChargeSummaryByExtension(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.MainRevenue
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Revenue
                     Return New ReportMainRevenue(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByOrganization
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Organization
                     Return New ReportDetailChargeSummaryByOrganization(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByOrgAndExtension
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Org_And_Extension
                     Return New ReportDetailChargeSummaryByOrgAndExtension(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeByAccountsTopOrganization
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Accounts_Top_Organization
                     Return New ReportDetailChargeSummaryByAccountsTopOrganization(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrganizationAndAccount
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Rollup_Organization_And_Account
                     Return New ReportDetailChargeSummaryByRollupOrganizationAndAccount(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrganization
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Rollup_Organization
                     Return New ReportDetailChargeSummaryByRollupOrganization(Me)
 
-                Case DTO.Table.BillingReportTemplate.ReportSelection.DetailChargeSummaryByRollupOrgAndExtension
+                Case DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Rollup_Org_And_Extension
                     Return New ReportDetailChargeSummaryByRollupOrgAndExtension(Me)
                 ' An unknown selection throws, and the message names the selection.
                 Case Else

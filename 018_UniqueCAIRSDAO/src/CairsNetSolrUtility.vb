@@ -93,7 +93,7 @@ Public Class ProducerConsumerChangeLog
       rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.RecordGUID)) = entry.RecordGUID
       ' AddedDate uses the application server's clock, while cleanup compares it with the
       ' index's own last-modified time.
-      rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.AddedDate)) = Date.Now
+      rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.Log_Date)) = Date.Now
       rowData.Item(tmpSample.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.Is_Deleted_Record)) = entry.IsDeletedRecord
       tbl.Rows.Add(rowData)
 
@@ -135,7 +135,7 @@ Public Class ProducerConsumerChangeLog
       .AddFromClause()
       .AddRawSQLText(tmp.TableName)
       .AddWhereClause()
-      .AddRawSQLText(Unique.Utilities.ADOMod.SQLExpr(tmp.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.AddedDate), "<", indexLastModifiedTime))
+      .AddRawSQLText(Unique.Utilities.ADOMod.SQLExpr(tmp.Fn(Common.Schema.GlobalSearchDeltaImportLog.Fields.Log_Date), "<", indexLastModifiedTime))
     End With
 
     Using dbCmd As System.Data.Common.DbCommand = cb.BuildDbCommand()

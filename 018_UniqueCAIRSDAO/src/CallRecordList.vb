@@ -213,7 +213,7 @@ Public Class CallRecordList
                                   bacGUID, _
                                   DbType.String)
         oBuilder.AddRawSQLText(" AND ")
-        oBuilder.AddRawSQLText(schBilledHistory.Fn(Schema.BilledHistory.Fields.BillingDate, False) & " BETWEEN '" & fromDate.ToShortDateString() & "' AND '" & toDate.ToShortDateString() & "'")
+        oBuilder.AddRawSQLText(schBilledHistory.Fn(Schema.BilledHistory.Fields.Billed_Date, False) & " BETWEEN '" & fromDate.ToShortDateString() & "' AND '" & toDate.ToShortDateString() & "'")
         Dim cmd As DbCommand = oBuilder.BuildDbCommand(True)
         Dim oDs As New DataSet
         oDs = oHelper.DB.ExecuteDataSet(cmd)

@@ -201,7 +201,7 @@ Public Class Circuit : Inherits DAOBase
         daoCB.AddSQLExpression(v.Fn(Common.Schema.Circuit.Fields.GUID), "=", p_modelState.HashTable(Common.Schema.Circuit.Fields.GUID.ToString), DbType.Guid)
 
         Dim cmd As DbCommand = daoCB.BuildDbCommand()
-        cmd.CommandTimeout = Common.Display.DisplayBuilder.CommandTimeout
+        cmd.CommandTimeout = DisplayBuilder.CommandTimeout
         Dim ds As DataSet = daoHelper.DB.ExecuteDataSet(cmd)
         ' The result table is renamed to the view name so callers can look it up by that name.
         ds.Tables(0).TableName = v.ViewName
@@ -362,7 +362,7 @@ Public Class Circuit : Inherits DAOBase
         End If
 
         Dim cmd As DbCommand = daoCB.BuildDbCommand(True)
-        cmd.CommandTimeout = Common.Display.DisplayBuilder.CommandTimeout
+        cmd.CommandTimeout = DisplayBuilder.CommandTimeout
         Dim ds As DataSet = daoH.DB.ExecuteDataSet(cmd)
         ds.Tables(0).TableName = vW_CircuitList.ViewName
 

@@ -38,20 +38,20 @@ Partial Public Class SwitchSync
                     Exit Sub
                 End If
 
-                Dim setCategory As DTO.Lookups.SetType
+                Dim setCategory As Schema.SetType.CategoryType
                 ' A set category other than the four below leaves featureType at 5 for the lookup.
                 If featureType = 5 Then
                     setCategory = SetType.DoGetSetCategoryUsingSetTypeName(reportData.Item("type").ToString)
                     'feature type 5 in the reports is resolved to the feature type of the set category
                     'before it is passed to the options lookup
-                    If setCategory = DTO.Lookups.SetType.Main Then
-                        featureType = DTO.Lookups.SwitchSync.FeatureType.Main
-                    ElseIf setCategory = DTO.Lookups.SetType.DSC Then
-                        featureType = DTO.Lookups.SwitchSync.FeatureType.DSC
-                    ElseIf setCategory = DTO.Lookups.SetType.OffHook Then
-                        featureType = DTO.Lookups.SwitchSync.FeatureType.OffHook
-                    ElseIf setCategory = DTO.Lookups.SetType.Slottable Then
-                        featureType = DTO.Lookups.SwitchSync.FeatureType.Slottable
+                    If setCategory = Schema.SetType.CategoryType.Main Then
+                        featureType = FeatureTypes.Main
+                    ElseIf setCategory = Schema.SetType.CategoryType.DSC Then
+                        featureType = FeatureTypes.DSC
+                    ElseIf setCategory = Schema.SetType.CategoryType.OffHook Then
+                        featureType = FeatureTypes.OffHook
+                    ElseIf setCategory = Schema.SetType.CategoryType.Slottable Then
+                        featureType = FeatureTypes.Slottable
                     End If
                 End If
 
@@ -77,7 +77,7 @@ Partial Public Class SwitchSync
                         If switchType = 4 AndAlso opsArray(i).Trim.LastIndexOf("D") = opsArray(i).Trim.Length - 1 Then
                             'if dn value then skip, if this statement is false means maybe the CID at the end is missing so we want to keep it
                             Continue For
-                        ElseIf switchType = 4 AndAlso featureType <> DTO.Lookups.SwitchSync.FeatureType.DN Then
+                        ElseIf switchType = 4 AndAlso featureType <> FeatureTypes.DN Then
                             'At this point it is a ch-10 configured set ABBR value that was not found in the ABBR table
                             If IsNumeric(opsArray(i)) Then
                                 ' dnRange is only True after a feature was added, so featureColl
@@ -142,7 +142,7 @@ Partial Public Class SwitchSync
                 ' message. For switch type 4 with the DN feature type, only the first token is
                 ' named.
                 If featureColl.Count = 0 Then
-                    If featureType <> DTO.Lookups.SwitchSync.FeatureType.DN Then
+                    If featureType <> FeatureTypes.DN Then
                         optsNoFeatures = String.Format("WARNING: This set contains features not found in the CAIRS.NET database. Please contact Contoso Support Desk for assistance.")
                     Else
                         If switchType = 4 Then

@@ -67,7 +67,7 @@ Public Class ConfigurationPackageItems
     ''' service items are listed together.
     ''' </summary>
     Protected Overrides Function DoList_WithSearch(ByVal p_modelState As Utilities.ModelState, ByVal searchGroup As Utilities.Search.Group, ByVal displayKeyList As String, Optional ByVal sqlOrderByClause As String = Nothing, Optional ByVal customDropDownSearchGroup As Utilities.Search.Group = Nothing) As DataSet
-        Dim stType = Schema.EquipmentServiceType.Fields.Equipment.ToString()
+        Dim stType = Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type.ToString()
         If p_modelState.HashTable.Contains(stType) Then
             Dim _isEquip As Boolean = CType(p_modelState.HashTable(stType), Boolean)
 
@@ -104,7 +104,7 @@ Public Class ConfigurationPackageItems
         Dim ds = CType(p_modelState.HashTable("DataSet"), DataSet)
 
         ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()).Caption = _costCaption & " Type"
-        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()).Caption = _costCaption & " Name"
+        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption = _costCaption & " Name"
 
         ' Captions come from enum names with underscores turned into spaces. For example,
         ' Subcost_Name becomes "Subcost Name".
@@ -116,7 +116,7 @@ Public Class ConfigurationPackageItems
     ''' Without the Equipment flag, this does nothing and the captions stay as loaded.
     ''' </summary>
     Private Overloads Sub SetBillableCostTypeNameCaption(ByVal p_modelState As Utilities.ModelState)
-        Dim stType = Schema.EquipmentServiceType.Fields.Equipment.ToString()
+        Dim stType = Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type.ToString()
         If p_modelState.HashTable.Contains(stType) Then
             Dim _isEquip As Boolean = CType(p_modelState.HashTable(stType), Boolean)
             SetBillableCostTypeNameCaption(p_modelState, _isEquip)
@@ -133,7 +133,7 @@ Public Class ConfigurationPackageItems
             GetDropdown_ForDataset(p_modelState, CType(p_modelState.HashTable("DataSet"), DataSet))
         Else
             Dim stEquipField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()
-            Dim stItemField As String = Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()
+            Dim stItemField As String = Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()
             ' If both keys are present, the type key takes precedence, and a stock item list is
             ' built only when the type key is absent.
             If p_modelState.HashTable.Contains(stEquipField) Then
@@ -148,7 +148,7 @@ Public Class ConfigurationPackageItems
     End Sub
 
     Private Sub GetDropdown_ForBillableItem(ByVal p_modelState As Utilities.ModelState)
-        Dim stEntityGuid As String = Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()
+        Dim stEntityGuid As String = Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()
         Dim entityGuid As Guid = CType(p_modelState.HashTable(stEntityGuid), Guid)
 
         Dim schEquip As New Schema.EquipmentServiceMain()
@@ -166,7 +166,7 @@ Public Class ConfigurationPackageItems
         ' Shared and every other policy both go to OtherPolicy, which branches on Shared again to
         ' choose wider columns.
         Select Case policy
-            Case Schema.EquipmentServiceType.InventoryPolicy.Specified_Serial_Number
+            Case Schema.EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity
                 ' The billable cost GUID, not a type GUID, is passed into the parameter named
                 ' equipGuid.
                 GetDropdown_ForBillableItem_ManageEachItemPolicy(p_modelState, policy, entityGuid, helper)
@@ -279,15 +279,15 @@ Public Class ConfigurationPackageItems
         ' The same query is run twice with its two GUID columns swapped. Each result is sorted by
         ' its own first column.
         Dim dtSubcost As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schDropCost, schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Service_Cost_GUID), packageGUID)
-        Dim dtServiceCost As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schDropCost, schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Equipment_Service_Main_GUID), packageGUID)
+        Dim dtServiceCost As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schDropCost, schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID), packageGUID)
 
         ' This reads the caption that SetBillableCostTypeNameCaption set on the main table, so
         ' that step must run before the dropdowns are built. For example, a False flag gives
         ' "Equipment Name", which then titles the value column of one list and names the extra
         ' column of the other.
-        Dim stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()).Caption
+        Dim stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption
         If stSubCostCaption = String.Empty Then
-            stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString()).ColumnName
+            stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).ColumnName
         End If
         ' Both tables end up keyed by ValueKEY. Here DataVALUE holds the service cost GUID and the
         ' main GUID is kept under the column name "Equipment Service Main GUID".
@@ -297,12 +297,12 @@ Public Class ConfigurationPackageItems
         ' GUID is kept under the caption text, such as "Equipment Name".
         dtServiceCost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Service_Cost_GUID)).ColumnName = stSubCostCaption
 
-        Dim stBillCaption = Replace(Schema.View.PackageBillableCostDropdown.Fields.Equipment_Service_Main_GUID.ToString(), "_", Space(1))
-        dtServiceCost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Equipment_Service_Main_GUID)).Caption = stBillCaption
-        dtServiceCost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Equipment_Service_Main_GUID)).ColumnName = "DataVALUE"
-        dtSubcost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Equipment_Service_Main_GUID)).ColumnName = stBillCaption
+        Dim stBillCaption = Replace(Schema.View.PackageBillableCostDropdown.Fields.GUID.ToString(), "_", Space(1))
+        dtServiceCost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID)).Caption = stBillCaption
+        dtServiceCost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID)).ColumnName = "DataVALUE"
+        dtSubcost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID)).ColumnName = stBillCaption
 
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtSubcost, Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid.ToString())
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtSubcost, Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString())
 
         ' Only the Billable_Cost list gets a "(none)" entry. The Billable_Cost_Guid list offers no
         ' blank choice.
@@ -323,7 +323,7 @@ Public Class ConfigurationPackageItems
         Dim whichNameField As String
         ' The name column is always the other of the two GUID fields.
         If whichField = schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Service_Cost_GUID) Then
-            whichNameField = schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Equipment_Service_Main_GUID)
+            whichNameField = schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID)
         Else
             whichNameField = schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Service_Cost_GUID)
         End If
@@ -335,7 +335,7 @@ Public Class ConfigurationPackageItems
         cb.AddRawSQLText(schDropCost.ViewName)
 
         Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        srchGrp.AddItemToSearch(New Utilities.Search.Item(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.Configuration_Package_Guid), "=", packageGUID, System.Data.DbType.Guid))
+        srchGrp.AddItemToSearch(New Utilities.Search.Item(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.PackageGUID), "=", packageGUID, System.Data.DbType.Guid))
 
         cb.AddWhereClauseFromSearchGroup(srchGrp, True)
 
@@ -373,7 +373,7 @@ Public Class ConfigurationPackageItems
         cb.AddRawSQLText(schDropItem.ViewName)
 
         Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        srchGrp.AddItemToSearch(New Utilities.Search.Item(schDropItem.Fn(Schema.View.PackageBillableItemDropdown.Fields.Configuration_Package_Guid), "=", PackageGUID, System.Data.DbType.Guid))
+        srchGrp.AddItemToSearch(New Utilities.Search.Item(schDropItem.Fn(Schema.View.PackageBillableItemDropdown.Fields.PackageGUID), "=", PackageGUID, System.Data.DbType.Guid))
 
         cb.AddWhereClauseFromSearchGroup(srchGrp, True)
 
@@ -430,7 +430,7 @@ Public Class ConfigurationPackageItems
         ' The table name depends on exact string equality with this Fn result. The first table is
         ' named for Billable_Cost_Guid and the other for Billable_Cost.
         If fnFirstField = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Service_Cost_Name, False) Then
-            colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.Billable_Cost_Guid, False)
+            colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID, False)
         Else
             colName = schPack.FnAdditional(Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost)
         End If

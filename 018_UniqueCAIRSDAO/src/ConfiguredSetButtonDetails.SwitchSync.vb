@@ -132,12 +132,12 @@ Public Class ConfiguredSetButtonDetails
         ' columns, all ascending, and puts function key before number. Rows are handled in
         ' exactly this order, so changing it changes which record each handler meets first.
         If (syncTypes = DTO.Table.SwitchSyncProject.RecordsToSync.Out_of_Sync_Records) Then
-            m_sql = $"{Schema.DirectoryLine.Fields.PortGUID.ToString}_CAIRS DESC," &
+            m_sql = $"{Schema.SetMain.Fields.PortGUID.ToString}_CAIRS DESC," &
                     $"{Schema.SetButton.Fields.PortAppearance_Position.ToString}_CAIRS DESC," &
                     $"{Schema.SetButton.Fields.PortAppearance_Number.ToString}_CAIRS DESC," &
                     $"{Schema.SetButton.Fields.FunctionKey.ToString}_CAIRS"
         Else
-            m_sql = $"{Schema.DirectoryLine.Fields.PortGUID.ToString}," &
+            m_sql = $"{Schema.SetMain.Fields.PortGUID.ToString}," &
                     $"{Schema.SetButton.Fields.PortAppearance_Position.ToString}," &
                     $"{Schema.SetButton.Fields.FunctionKey.ToString}," &
                     $"{Schema.SetButton.Fields.PortAppearance_Number.ToString}"

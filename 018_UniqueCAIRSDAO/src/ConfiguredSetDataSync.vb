@@ -113,18 +113,18 @@ Public Class ConfiguredSetDataSync
     Protected Overridable Function GetCounts(ByVal projectGuid As Guid, ByVal tableName As String) As DataTable
         Dim DAO As New DAOHelper(Nothing, Nothing, Nothing)
         Dim Cmd As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(DAO)
-        Dim inSync As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Live)
-        Dim inProcess As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InProcess)
-        Dim inProgress As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InQueue)
-        Dim notInSwitch As String = GetRecordValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SwitchSyncRecordState.NotInSwitch)
+        Dim inSync As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete)
+        Dim inProcess As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Processing)
+        Dim inProgress As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Waiting_Evaluation)
+        Dim notInSwitch As String = GetRecordValueFromEnum(DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch)
         Cmd.AddRawSQLText("SELECT COUNT(*) AS [Total], ")
         ' Enum values are written into the SQL as integer literals; Live rows count as in sync.
         Cmd.AddRawSQLText("SUM(CASE WHEN Processing_State = " & inSync & " THEN 1 ELSE 0 END) AS InSync, ")
         Cmd.AddRawSQLText("SUM(CASE WHEN Record_State = " & notInSwitch & " THEN 1 ELSE 0 END) AS NotInSwitch, ")
         'This is done in a subcall so that it can be called for both OutOfSync and NotInCairs
-        GetOutOfSyncSubCount(Cmd, "OutOfSync", Unique.CAIRS.DTO.Table.SwitchSyncProject.SwitchSyncRecordState.InCAIRS)
+        GetOutOfSyncSubCount(Cmd, "OutOfSync", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync)
         ' NotInCAIRS applies the same out-of-sync rule to rows whose record state is NewRecord.
-        GetOutOfSyncSubCount(Cmd, "NotInCAIRS", Unique.CAIRS.DTO.Table.SwitchSyncProject.SwitchSyncRecordState.NewRecord)
+        GetOutOfSyncSubCount(Cmd, "NotInCAIRS", DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS)
         ' UnableToSync counts rows whose Status contains EXCEPTION and that are not Live, not
         ' InQueue and not NotInSwitch. It must stay the last column, because it has no trailing
         ' comma before FROM.
@@ -147,8 +147,8 @@ Public Class ConfiguredSetDataSync
     ''' must always follow it.
     ''' </summary>
     Private Sub GetOutOfSyncSubCount(ByVal cmdBldr As DAOHelper.DAOCommandBuilder, ByVal fieldName As String, ByVal recordState As DTO.Table.SwitchSyncProject.SwitchSyncRecordState)
-        Dim inSync As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Live)
-        Dim inProcess As String = GetProcessValueFromEnum(Unique.CAIRS.DTO.Table.SwitchSyncProject.SyncRecordProcessingState.InProcess)
+        Dim inSync As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete)
+        Dim inProcess As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Processing)
         Dim state As String = GetRecordValueFromEnum(recordState)
         cmdBldr.AddRawSQLText("SUM(CASE WHEN (Status IS NULL AND Processing_State <> " & inSync)
         cmdBldr.AddRawSQLText(" AND Processing_State <> " & inProcess)
@@ -280,7 +280,7 @@ Public Class ConfiguredSetDataSync
         ' TOP 1 takes one GUID when several numbers share the text. If nothing matches, the
         ' subquery yields NULL and this term matches no row.
         cmdBldr.AddRawSQLText(String.Format("(SELECT TOP 1 {0} FROM {1} WHERE ", "GUID", number.TableName))
-        cmdBldr.AddSQLExpression(number.Fn(Schema.NumberPlanListing.Fields.DN, True), "=", searchText, DbType.String)
+        cmdBldr.AddSQLExpression(number.Fn(Schema.NumberPlanListing.Fields.Directory_Number, True), "=", searchText, DbType.String)
         cmdBldr.AddRawSQLText(")")
         cmdBldr.AddOrClause()
         'PBX port section (PORTID)

@@ -189,7 +189,7 @@ Public Class SetSync_NotInSwitch
             ' the m_directoryName column. When the check finds null, dlGuid stays Guid.Empty
             ' and is used as-is in the member filter below.
             If Not record("DirectoryLineGUID") Is DBNull.Value Then dlGuid = GuidHelper.ObjectToGuid(record(m_directoryName))
-            If Not record(Common.Schema.DirectoryLine.Fields.PortGUID.ToString) Is DBNull.Value Then portGuid = GuidHelper.ObjectToGuid(record(Common.Schema.DirectoryLine.Fields.PortGUID.ToString))
+            If Not record(Common.Schema.SetMain.Fields.PortGUID.ToString) Is DBNull.Value Then portGuid = GuidHelper.ObjectToGuid(record(Common.Schema.SetMain.Fields.PortGUID.ToString))
 
             Dim rows() As DataRow
 
@@ -381,13 +381,13 @@ Friend Class SetSync_SharedProcs
                 m_featureType = mySyncCommands.PortTypeFromPortBySwitch.ExecuteScalar
                 If m_featureType = FeatureTypes.DataEquipped AndAlso record(Common.Schema.SetMain.Fields.SetTypeGUID.ToString) IsNot DBNull.Value Then
                     Select Case Unique.CAIRS.DAO.SetType.DoGetSetCategoryUsingSetTypeGUID(record(Common.Schema.SetMain.Fields.SetTypeGUID.ToString))
-                        Case SetCategory.Lite
+                        Case Common.Schema.SetType.CategoryType.Lite
                             m_featureType = FeatureTypes.Lite
-                        Case SetCategory.Standard
+                        Case Common.Schema.SetType.CategoryType.Standard
                             m_featureType = FeatureTypes.Standard
-                        Case SetCategory.ITR1
+                        Case Common.Schema.SetType.CategoryType.ITR1
                             m_featureType = FeatureTypes.ITR1
-                        Case SetCategory.ITR2
+                        Case Common.Schema.SetType.CategoryType.ITR2
                             m_featureType = FeatureTypes.ITR2
                     End Select
                 End If
@@ -449,7 +449,7 @@ Public Class FeatureKeyMapDataSync
         If doStatusCounts Then
             DoGetStatusCounts(p_modelState)
         ElseIf doSetGoodRecordsToInProcess Then
-            DoSetGoodRecordsToInProcess(p_modelState)
+            Me.DoSetGoodRecordsToInProcess(p_modelState)
         Else
             MyBase.ManageCustomActionKey(p_modelState)
         End If
@@ -526,7 +526,7 @@ Public Class HuntGroupMemberDataSync
         If doStatusCounts Then
             DoGetStatusCounts(p_modelState)
         ElseIf doSetGoodRecordsToInProcess Then
-            DoSetGoodRecordsToInProcess(p_modelState)
+            Me.DoSetGoodRecordsToInProcess(p_modelState)
         Else
             MyBase.ManageCustomActionKey(p_modelState)
         End If
@@ -562,7 +562,7 @@ Public Class HuntGroupMemberDataSync
         tmpBuilder.AddSQLExpression(Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString, "=", searchText, DbType.String)
         Dim tmpCMD As System.Data.Common.DbCommand = tmpBuilder.BuildDbCommand(True)
         Dim huntGroupGuid As Object = lookupHelper.DB.ExecuteScalar(tmpCMD)
-        cmdBldr.AddSQLExpression(Common.Schema.View.SwitchHuntGroupMemberView.Fields.SwitchHuntGroupGUID.ToString, "=", huntGroupGuid, DbType.Guid)
+        cmdBldr.AddSQLExpression(Common.Schema.View.SwitchHuntGroupMemberView.Fields.DirectoryHuntGroupGUID.ToString, "=", huntGroupGuid, DbType.Guid)
 
     End Sub
 
@@ -604,7 +604,7 @@ Public Class NumberPlanListingDataSync
         If doStatusCounts Then
             DoGetStatusCounts(p_modelState)
         ElseIf doSetGoodRecordsToInProcess Then
-            DoSetGoodRecordsToInProcess(p_modelState)
+            Me.DoSetGoodRecordsToInProcess(p_modelState)
         Else
             MyBase.ManageCustomActionKey(p_modelState)
         End If
@@ -639,3 +639,24 @@ Public Class NumberPlanListingDataSync
 End Class
 
 #End Region
+
+''' <summary>
+''' Feature types of a set button's port (SetSync_SharedProcs.FeatureType). Values 0 to 4 are the
+''' switch feature categories GetFeatureCodeGUID looks codes up by; DataEquipped is the port type 5
+''' that is resolved to the type of the set's category. The rest have no stored value shown
+''' anywhere: the next free values.
+''' </summary>
+Public Enum FeatureTypes
+    DataEquipped = 5
+    Physical = 6
+    Virtual = 7
+    Lite = 8
+    Standard = 9
+    ITR1 = 10
+    ITR2 = 11
+    Main = 12
+    DSC = 13
+    OffHook = 14
+    Slottable = 15
+    DN = 16
+End Enum

@@ -151,7 +151,7 @@ Public Class ConnectionPath
 								Dim bGetAndAdd As Boolean = False
 
 								Select Case fnAssGUID
-									Case schAss.Fn(Schema.Assignment.Fields.Guid_SetGuid, False)
+									Case schAss.Fn(Schema.Assignment.Fields.SetGUID, False)
 										assignmentListData.SetGUID = value
 
 										'use the name from Assignment instead of from Circuit to display the correct name in set path details
@@ -165,7 +165,7 @@ Public Class ConnectionPath
 										assignmentListData.DirectoryNumber = assignmentPath.AssignmentName
 										assignmentListData.Port = assignmentPath.Port
 
-									Case schAss.Fn(Schema.Assignment.Fields.Guid_AS5300, False)
+									Case schAss.Fn(Schema.Assignment.Fields.AS5300SetGUID, False)
 										assignmentListData.AS5300GUID = value
 
 										'use the name from Assignment instead of from Circuit to display the correct name in set path details
@@ -242,10 +242,10 @@ Public Class ConnectionPath
 		builder.AddRawSQLText(schCrossMain.Fn(Schema.CrossConnect.Fields.AssignmentGuid, True))
 		builder.AddRawSQLText(" FROM ")
 		builder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schCrossMain.TableName, schCrossMain.Fn(Schema.CrossConnect.Fields.Guid, False), _
-		    schCrossPath.TableName, schCrossPath.Fn(Schema.CrossPath.Fields.Guid_CrossConnect, False), _
+		    schCrossPath.TableName, schCrossPath.Fn(Schema.CrossPath.Fields.CrossConnectGUID, False), _
 		    True, Nothing, False))
 		builder.AddRawSQLText(" WHERE ")
-		builder.AddSQLExpression(schCrossPath.Fn(Schema.CrossPath.Fields.Guid_ConnectionPath, False), "=", pathGuid, DbType.Guid)
+		builder.AddSQLExpression(schCrossPath.Fn(Schema.CrossPath.Fields.ConnectionPathGUID, False), "=", pathGuid, DbType.Guid)
 
 		Dim cmd As DbCommand = builder.BuildDbCommand(True)
 		Dim dt As DataTable = dbHelper.FillDataTable(cmd, schCrossMain.TableName, False, False)

@@ -2310,7 +2310,7 @@ Friend Class Connectivity
             If connView IsNot Nothing Then
                 ' A deleted network on dedicated plant keeps its CrossConnect row but loses its
                 ' assignment. The assignment itself is marked deleted in every case.
-                If connView.DedicatedPlant <> DTO.Table.CrossConnect.DedicatedPlant.Neither Then
+                If connView.DedicatedPlant <> DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated Then
                     Dim mainCross As DTO.Table.CrossConnect.DTOBasic = Root.DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.CrossConnect.DTOBasic).Single(connView.GUID)
                     mainCross.AssignmentGUID = Nothing
                     Root.DAOCore.DAODataCommand.CommonTableQuery(Of DTO.Table.CrossConnect.DTOBasic).Update(mainCross)
@@ -2419,7 +2419,7 @@ Friend Class Connectivity
             Return
         End If
 
-        If cable.DedicatedPlant <> DTO.Table.CrossConnect.DedicatedPlant.Neither Then
+        If cable.DedicatedPlant <> DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated Then
             Return
         End If
 
@@ -2428,7 +2428,7 @@ Friend Class Connectivity
         End If
 
         If cable.CurrentRow.RowState = DataRowState.Added Then
-            Throw New ApplicationException("When adding dedicated plant, the dedicated plant field cannot be set to " & Utilities.StringManip.RemoveUnderscoresFromText(DTO.Table.CrossConnect.DedicatedPlant.Neither.ToString))
+            Throw New ApplicationException("When adding dedicated plant, the dedicated plant field cannot be set to " & Utilities.StringManip.RemoveUnderscoresFromText(DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated.ToString))
         End If
 
 

@@ -236,7 +236,7 @@ Friend Class ConnectivityImportRawDetail
 
         If _isMarkedLast = True Then
             For Each _drRawData As DataRow In _dtRawData.Rows
-                _drRawData.Item(_positionHandled) = DTO.Table.CrossImportRawDetail.ImportStatus.HasBeenImported
+                _drRawData.Item(_positionHandled) = DTO.Table.CrossImportRawDetail.ImportStatus.Successful
                 _drRawData.Item(_positionNotes) = DBNull.Value
             Next
         Else
@@ -268,9 +268,9 @@ Friend Class ConnectivityImportRawDetail
             If _guidValues.HasFailed = False Then
                 ' Processed rows are written only when every row of the group succeeded.
                 MyBase.DoUpdateWithoutDisplay(_dtProcessed, Nothing)
-                _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.HasBeenImported
+                _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.Successful
             ElseIf _guidValues.HasFailed = True Then
-                _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.FailedToImport
+                _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.Failed
             End If
 
             For Each _drInfo As DataRow In _dtRawData.Rows()
@@ -278,7 +278,7 @@ Friend Class ConnectivityImportRawDetail
                 ' The failing row keeps the note written by the lookup or by row creation.
                 ' Other rows get the group note only when their Notes is null, so older notes
                 ' are kept. On success, existing notes are left as they are.
-                If _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.FailedToImport AndAlso _
+                If _statusStruct = DTO.Table.CrossImportRawDetail.ImportStatus.Failed AndAlso _
                     _drInfo.Item(_positionNotes) Is DBNull.Value Then
                     _drInfo.Item(_positionNotes) = "Failed because one of the record in this cross connect group failed."
                 End If
@@ -356,7 +356,7 @@ Friend Class ConnectivityImportRawDetail
                     .AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.Building.Fields.Building_Name.ToString, "=", _strBuilding, DbType.String, "", SimpleSqlFunctionType.None))
                     ' Building names are matched only within the raw row's site.
                     .AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.Building.Fields.SiteGUID.ToString, "=", _importSiteGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
-                    _results.GuidBuilding = GuidHelper.ObjectToGuid(ExecuteScalarBySearch(helperDAO, "Building", Unique.CAIRS.Common.Schema.Building.Fields.ID.ToString, _
+                    _results.GuidBuilding = GuidHelper.ObjectToGuid(ExecuteScalarBySearch(helperDAO, "Building", Unique.CAIRS.Common.Schema.Building.Fields.GUID.ToString, _
                                                               _buildingSearch, False, False))
                     If _results.GuidBuilding = Guid.Empty Then _strError = "Building " & _strBuilding & " was not found."
                 End With

@@ -365,7 +365,7 @@ Public Class DirectoryLine
         Dim CalledNum As Integer
         Dim guidToBecomePrimary As Guid
         Dim dlPortSchema As New Common.Schema.View.DirectoryLineAssignedToPort
-        Dim guidItem As New Utilities.Search.Item(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.LineGUID), "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim guidItem As New Utilities.Search.Item(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.GUID), "=", Guid.Empty, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
         Using daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Using Cmd As System.Data.Common.DbCommand = MyBase.BuildCommandWithoutDisplay(daoHelper, dlPortSchema.ViewName, guidItem, Nothing, 0, "*", Nothing, False)
                 Cmd.Connection = Connection
@@ -378,7 +378,7 @@ Public Class DirectoryLine
                             If Not dr(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.Line)) Is DBNull.Value Then
                                 'here we are parsing out the called number from the set config
                                 CS2nd = Replace(CType(dr(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.Line)), String), " ", "")
-                                PrimaryGuid = GuidHelper.ObjectToGuid(dr(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.DirectoryLineGUID)))
+                                PrimaryGuid = GuidHelper.ObjectToGuid(dr(dlPortSchema.Fn(Common.Schema.View.DirectoryLineAssignedToPort.Fields.GUID)))
                                 Dim m As Match = Regex.Match(CS2nd, "\d+")
                                 'we save the current called number, doesnt matter what type
                                 CalledNum = CInt(m.Value)

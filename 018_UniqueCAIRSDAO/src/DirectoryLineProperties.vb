@@ -304,11 +304,11 @@ Public Class DirectoryLineProperties
         Dim serExc As New ServiceExceptionLog()
 
 
-        modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.ServiceName, False)) = "Change COS"
-        modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.MethodName, False)) = "Change COS"
+        modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.System, False)) = "Change COS"
+        modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.Action, False)) = "Change COS"
         modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.Message, False)) = message
         modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.Description, False)) = description
-        modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.Data, False)) = ""
+        modState.HashTable(serExcSchema.Fn(Schema.ServiceExceptionLog.Fields.Description, False)) = ""
 
         serExc.Do_Insert(modState)
     End Sub
@@ -319,7 +319,7 @@ Public Class DirectoryLineProperties
     ''' </summary>
     Friend Sub ScriptProcessComplete(ByVal scriptStatus As DTO.Table.SwitchRequest.ProcessStatus, ByVal successMessage As String, ByVal failureMessage As String, ByVal databaseRowToUpdateWhenFinished As DataRow)
         Select Case scriptStatus
-            Case Is = DTO.Table.SwitchRequest.ProcessStatus.Success
+            Case Is = DTO.Table.SwitchRequest.ProcessStatus.FinishedSuccessful
                 ChangeCOSInDB(databaseRowToUpdateWhenFinished)
                 LogError("COS change success", successMessage)
             Case Else
@@ -601,7 +601,7 @@ Public Class DirectoryLineProperties
         dbCB.AddRawSQLText("UPDATE ")
         dbCB.AddRawSQLText("DirectoryLineProperties")
         dbCB.AddRawSQLText(" SET ")
-        dbCB.AddSQLExpression(Common.Schema.DirectoryLineProperties.Fields.HuntGroup.ToString, "=", huntGroupName, DbType.String)
+        dbCB.AddSQLExpression(Common.Schema.DirectoryLineProperties.Fields.Switch_Hunt_Group.ToString, "=", huntGroupName, DbType.String)
         dbCB.AddRawSQLText(" WHERE ")
         dbCB.AddSQLExpression(Common.Schema.DirectoryLineProperties.Fields.GUID.ToString, "=", dirLinePropGUID, DbType.Guid)
 

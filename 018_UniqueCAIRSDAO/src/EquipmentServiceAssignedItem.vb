@@ -424,7 +424,7 @@ Public Class EquipmentServiceAssignedItem
                     operation = New Common.Helpers.DAOCore.Billing.Inventory.Dropdown.BySerialNumber(m_DynamicBilling)
                 End If
                 ' The resulting DataSet replaces anything stored under "DataSet".
-                Dim dt As DataTable = operation.FillDataTable(billCostGuid, billCurrentItemGuid, objEmptyEquipAssigned.Fn(Schema.EquipmentServiceAssignedItem.Fields.BILLABLE_ITEM_RECORD_GUID))
+                Dim dt As DataTable = operation.FillDataTable(billCostGuid, billCurrentItemGuid, objEmptyEquipAssigned.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID))
                 Dim ds As New DataSet
                 ds.Tables.Add(dt)
                 p_modelState.HashTable("DataSet") = ds
@@ -440,9 +440,9 @@ Public Class EquipmentServiceAssignedItem
             ' All three branches call the same builder. The policy only changes the query inside
             ' it.
             Select Case policy
-                Case Schema.EquipmentServiceType.InventoryPolicy.TotalAvailable
+                Case Schema.EquipmentServiceType.InventoryPolicy.Restrict_by_Total_Quantity
                     GetDropdown_ForBillableItem_OtherPolicy(p_modelState, policy, billTypeGuid, util)
-                Case Schema.EquipmentServiceType.InventoryPolicy.BySerialNumber
+                Case Schema.EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity
                     GetDropdown_ForBillableItem_OtherPolicy(p_modelState, policy, billTypeGuid, util)
                 Case Else
                     'The default is the Non-SWM policy.
@@ -498,7 +498,7 @@ Public Class EquipmentServiceAssignedItem
         Dim currentItemGuid As Guid
 
         'Leave TotalQuantityAvailable out of the select statement when inventory policy is "NotApplicable".
-        If policy = Schema.EquipmentServiceType.InventoryPolicy.NotApplicable Then
+        If policy = Schema.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
             selectCols = {schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Name),
                           schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.SerialNumber),
                           schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.PartNumber)}
@@ -517,7 +517,7 @@ Public Class EquipmentServiceAssignedItem
         gNewSearch.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID), "=", equipGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
         ' Under TotalAvailable, only items with stock left are offered.
-        If policy = Schema.EquipmentServiceType.InventoryPolicy.TotalAvailable Then
+        If policy = Schema.EquipmentServiceType.InventoryPolicy.Restrict_by_Total_Quantity Then
             gNewSearch.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.TotalQuantityAvailable), ">", 0, DbType.Decimal, "", Utilities.Search.SimpleSqlFunctionType.None))
         End If
 
@@ -655,7 +655,7 @@ Public Class EquipmentServiceAssignedItem
         Dim helper = New DAOHelper
         qrySum = New DAOHelper.DAOCommandBuilder(helper)
         Dim schBillCostMain = New Schema.View.EquipmentServiceMainDropdown
-        Dim qryField1 As String = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.PrimaryKey)
+        Dim qryField1 As String = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.GUID)
         Dim qryField2 As String
 
         'Set the other field.
@@ -692,7 +692,7 @@ Public Class EquipmentServiceAssignedItem
         Dim dtDropTable As DataTable = helper.FillDataTable(qrySum.BuildDbCommand(True), schBillCostMain.ViewName, True, False)
 
         ' rename the guid column name to ValueKEY.
-        dtDropTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.PrimaryKey)).ColumnName = "ValueKEY"
+        dtDropTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.GUID)).ColumnName = "ValueKEY"
         Return dtDropTable
     End Function
 
@@ -729,7 +729,7 @@ Public Class EquipmentServiceAssignedItem
         Dim dtDropTable = GetDropdown_ForDataset_BillableItemGUID_BuildTable(p_modelState, ds, schBillItemGrid, billedAssnGUID)
 
         FillMissingDataValueField(dtDropTable, "(none)")
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtDropTable, Schema.EquipmentServiceAssignedItem.Fields.BILLABLE_ITEM_RECORD_GUID.ToString())
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtDropTable, Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID.ToString())
     End Sub
 
     Private Function GetDropdown_ForDataset_BillableItemGUID_BuildTable(p_modelState As Utilities.ModelState, ds As DataSet,
@@ -985,11 +985,11 @@ Public Class EquipmentServiceAssignedItem
                 Dim returnPolicy As DTO.Table.EquipmentServiceMain.ReturnPolicy = CType(CByte(dr(sch.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.RETURN_POLICY))), DTO.Table.EquipmentServiceMain.ReturnPolicy)
                 Dim installDate As Object = dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.INSTALL_DATE))
 
-                Dim itemGuid As Guid = CType(dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.BILLABLE_ITEM_RECORD_GUID)), Guid)
+                Dim itemGuid As Guid = CType(dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)), Guid)
                 ' The original quantity is used, and it falls back to 1 when it cannot be read.
-                Dim quantityAssigned As Decimal = Utilities.ConvHelper.TryDecimal(dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.QTY_ASSIGNED), DataRowVersion.Original), 1)
+                Dim quantityAssigned As Decimal = Utilities.ConvHelper.TryDecimal(dr(sch.Fn(Schema.EquipmentServiceAssignedItem.Fields.Quantity), DataRowVersion.Original), 1)
                 'Credit back to the inventory only when the return policy is "RETURN".
-                If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Return_ Then
+                If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Always Then
                     Using cnx = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralConnectionManager(CoreBase.Root.DAOCore.ConnectionInitializationBehavior.BeginTransaction, Nothing)
                         ' Stock is credited only when the install date is missing or is not yet in
                         ' the past. Example: an item installed tomorrow goes back to stock, and an
@@ -1089,7 +1089,7 @@ Public Class EquipmentServiceAssignedItem
 
                 'When the policy is "NOT RETURN" then we can ignore an item in the
                 '  billed assignment because it is currently gone.
-                If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Return_ AndAlso itemEquipServ.DeleteDate.HasValue AndAlso itemEquipServ.DeleteDate < Now Then
+                If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Always AndAlso itemEquipServ.DeleteDate.HasValue AndAlso itemEquipServ.DeleteDate < Now Then
                     ManageInventoryQuantity_DeductFromInventory_UseDTO(billableItemGuid, policy, -originalQty, p_modelState, existingCnx)
                 Else
                     ' An increase is always deducted, whatever the return policy. Example: 2
@@ -1105,7 +1105,7 @@ Public Class EquipmentServiceAssignedItem
                         'It is also possible if the newQty = oldQty then 
                         '  the same item would have been selected so the
                         '  changed value = 0 so no changes are needed.
-                        If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Return_ Then
+                        If returnPolicy = DTO.Table.EquipmentServiceMain.ReturnPolicy.Always Then
                             ManageInventoryQuantity_DeductFromInventory_UseDTO(billableItemGuid, policy, newQty - originalQty, p_modelState, existingCnx)
                         End If
                     End If
@@ -1190,7 +1190,7 @@ Public Class EquipmentServiceAssignedItem
     ''' alone whatever the change is.
     ''' </summary>
     Private Sub ManageInventoryQuantity_DeductFromInventory_UseDTO(billableItemGUID As Guid, p_policy As Schema.EquipmentServiceType.InventoryPolicy, quantityChangedBy As Decimal, p_modelState As Utilities.ModelState, existingCnx As CoreBase.Root.DAOCore.IConnectionManager)
-        If p_policy = Schema.EquipmentServiceType.InventoryPolicy.NotApplicable Then
+        If p_policy = Schema.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
             'If the item is not managed in inventory then 
             '  ignore this save request totally.
             Return
@@ -1984,9 +1984,9 @@ Public Class EquipmentServiceAssignedItem
                         Case DTO.Table.BilledAssignmentAccounts.ChargeType.Both
                             foundOneTimeRange = rBillAcct.OneTimeCharges
                             foundRecurringRange = rBillAcct.RecurringCharges
-                        Case DTO.Table.BilledAssignmentAccounts.ChargeType.OneTime
+                        Case DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges
                             foundOneTimeRange = rBillAcct.OneTimeCharges
-                        Case DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring
+                        Case DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges
                             foundRecurringRange = rBillAcct.RecurringCharges
                         ' Any other charge type skips both the flag update and the coverage check
                         ' for this account.

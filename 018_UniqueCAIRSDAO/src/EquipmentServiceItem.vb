@@ -72,7 +72,7 @@ Public Class EquipmentServiceItem
     ''' </summary>
     Protected Overrides Sub DoInsert(p_modelState As Utilities.ModelState)
         Dim numberGenerator As New Generator
-        Dim cp As New ParseArgs(DTO.Table.AutoNumberSchema.Component.Equipment)
+        Dim cp As New ParseArgs(DTO.Table.AutoNumberSchema.Component.Equipment_Service_ID)
         Dim itemSchema As New SchemaName
         Dim dt As DataTable = ModelStateUtil.GetDataTableFromModelState(p_modelState)
         ' The main record is looked up from the first row only and then used for every row. An
@@ -105,9 +105,9 @@ Public Class EquipmentServiceItem
             Dim BillCostTypeGUID As Guid = row(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString)
             Dim BillingCost As Common.Schema.EquipmentServiceType.InventoryPolicy = ExecuteScalarByRecord(daoHelp, "EquipmentServiceType", Common.Schema.EquipmentServiceType.Fields.Inventory_Policy.ToString, BillCostTypeGUID, "GUID", False)
 
-            If BillingCost <> Common.Schema.EquipmentServiceType.InventoryPolicy.None Then Return
+            If BillingCost <> Common.Schema.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then Return
             Dim billingCostMainGUID As Guid = row.Item("GUID")
-            Dim cp As New ParseArgs(DTO.Table.AutoNumberSchema.Component.Equipment)
+            Dim cp As New ParseArgs(DTO.Table.AutoNumberSchema.Component.Equipment_Service_ID)
             cp.EquipmentServiceName = StringManip.ObjectToString(row.Item(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceName.ToString))
             Dim itemID As String = StandardActions.GenerateNumber(cp)
             Dim m As New ModelState(String.Empty)
@@ -120,7 +120,7 @@ Public Class EquipmentServiceItem
             Dim newRow As DataRow = dt.NewRow
             newRow.Item("GUID") = Guid.NewGuid
             newRow.Item(Common.Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString) = billingCostMainGUID
-            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Status.ToString) = DTO.Table.EquipmentServiceItem.ItemStatus.Active
+            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Status.ToString) = DTO.Table.EquipmentServiceItem.ItemStatus.Existing
             newRow.Item(Common.Schema.EquipmentServiceItem.Fields.ItemID.ToString) = itemID
             dt.Rows.Add(newRow)
             ' The insert goes through this class's DoInsert, so the automatic-number rule is

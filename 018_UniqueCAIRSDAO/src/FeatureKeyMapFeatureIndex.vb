@@ -58,7 +58,7 @@ Public Class FeatureKeyMapFeatureIndex
             End If
 
             'For a list view get the switch type code and category
-            Dim swType As Unique.DTO.Table.Switch.SwitchType = SwitchType.Undefined
+            Dim swType As Unique.DTO.Table.Switch.SwitchType = SwitchType.Unknown
             If modState.HashTable.Contains("SwitchType") Then
                 swType = CType(modState.HashTable("SwitchType"), Byte)
             End If
@@ -178,7 +178,7 @@ Public Class FeatureKeyMapFeatureIndex
 
             ' Only the parent key filters this list, with no switch type or category filter as
             ' in DoList.
-            Dim item As New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureKeyMapGUID_FK.ToString,
+            Dim item As New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatures.Fields.FkmGUID.ToString,
                 "=", hostGuid, DbType.Guid)
 
             'By default sort our features by Feature code unless we have an override with field defined in the query string
@@ -188,7 +188,7 @@ Public Class FeatureKeyMapFeatureIndex
             retDS = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", privs, item, orderClause, modelState)
 
             ' Read after the query because it is only used to decide which columns to hide.
-            Dim swType As Unique.DTO.Table.Switch.SwitchType = SwitchType.Undefined
+            Dim swType As Unique.DTO.Table.Switch.SwitchType = SwitchType.Unknown
             If modelState.HashTable.Contains("SwitchType") Then
                 swType = CType(modelState.HashTable("SwitchType"), Byte)
             End If
@@ -247,7 +247,7 @@ Public Class FeatureKeyMapFeatureIndex
                 dt = GetSwitchFeatureCode_FeatureGUID_SwitchType_Category(featureGUID, swType, _Category)
                 dr = dt.Rows(0)
                 featureName = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.Feature_Name)), String)
-                manufacturerFeatureGUID = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.ManufacturerFeatureGuid)), Guid)
+                manufacturerFeatureGUID = CType(dr(fkmFeatMan.Fn(Schema.View.FkmFeatureManufacturer.Fields.Feature_GUID)), Guid)
 
                 modelState.HashTable("featureName") = featureName
                 modelState.HashTable("manufacturerFeatureGUID") = manufacturerFeatureGUID
@@ -262,7 +262,7 @@ Public Class FeatureKeyMapFeatureIndex
     Public Sub Do_PerformSync(ByVal p_modelState As Unique.Utilities.ModelState, ByVal p_userPrivs As Privileges)
         ' Both keys are checked before any record is read, so a bad request fails without
         ' touching the sync table.
-        If Not p_modelState.HashTable.Contains(CAIRS.Common.HashTable.KeyGUID) Then Throw New ArgumentNullException(CAIRS.Common.HashTable.KeyGUID & " is a required field")
+        If Not p_modelState.HashTable.Contains("GUID") Then Throw New ArgumentNullException("GUID" & " is a required field")
         If Not p_modelState.HashTable.Contains("SwitchGUID") Then Throw New NullReferenceException("SwitchGUID is a required field")
 
         ' Defaults to 0 when the caller gives no filter; the value is passed unchanged to
@@ -272,7 +272,7 @@ Public Class FeatureKeyMapFeatureIndex
             _recordsToSync = CInt(p_modelState.HashTable("SwitchDataSync.RecordsToSync"))
         End If
 
-        Dim syncGuid As Guid = CType(p_modelState.HashTable(CAIRS.Common.HashTable.KeyGUID), System.Guid)
+        Dim syncGuid As Guid = CType(p_modelState.HashTable("GUID"), System.Guid)
         ' The sync helpers below call ProcessRequest with m_UserPrivs, so the caller's
         ' privileges must be stored before the loop.
         m_UserPrivs = p_userPrivs
@@ -290,11 +290,11 @@ Public Class FeatureKeyMapFeatureIndex
         ' the rest of the batch still syncs.
         For n As Integer = 0 To syncRecords.Rows.Count - 1
             Try
-                If CInt(syncRecords.Rows(n)("Record_State")) = CAIRS.Common.Schema.SwitchSyncData.RecordState.DoNotExistInCairs Then
+                If CInt(syncRecords.Rows(n)("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS Then
                     DoNotInCAIRS(syncRecords.Rows(n))
-                ElseIf CInt(syncRecords.Rows(n)("Record_State")) = CAIRS.Common.Schema.SwitchSyncData.RecordState.DoNotExistOnSwitch Then
+                ElseIf CInt(syncRecords.Rows(n)("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch Then
                     DoNotInSwitch(syncRecords.Rows(n))
-                ElseIf CInt(syncRecords.Rows(n)("Record_State")) = CAIRS.Common.Schema.SwitchSyncData.RecordState.OutOfSync Then
+                ElseIf CInt(syncRecords.Rows(n)("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync Then
                     DoOutOfSync(syncRecords.Rows(n))
                 End If
                 ' Reached only when the handler returned without throwing. Rows whose
@@ -325,7 +325,7 @@ Public Class FeatureKeyMapFeatureIndex
         Dim dbHelper As New DisplayBuilderHelper
         Dim fkmSchema As New CAIRS.Common.Schema.FeatureKeyMapFeatIndex
         Dim fkmGuid As Guid = CType(p_modelState.HashTable("Parent_GUID"), System.Guid)
-        Dim fkmFeatIndexGuid As Guid = CType(p_modelState.HashTable(CAIRS.Common.HashTable.KeyGUID), System.Guid)
+        Dim fkmFeatIndexGuid As Guid = CType(p_modelState.HashTable("GUID"), System.Guid)
         Dim ds As DataSet
         Try
             ds = dbHelper.BuildDisplayDataByUserPrivileges(
@@ -468,7 +468,7 @@ Public Class FeatureKeyMapFeatureIndex
         Dim commandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         commandBuilder.AddRawSQLText("SELECT * From " & schema.ViewName)
         commandBuilder.AddRawSQLText(" WHERE ")
-        commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.ManufacturerFeatureGuid), "=", manufacturerFeatureGUID, DbType.Guid)
+        commandBuilder.AddSQLExpression(schema.Fn(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Feature_GUID), "=", manufacturerFeatureGUID, DbType.Guid)
         Return commandBuilder.BuildDbCommand()
     End Function
 

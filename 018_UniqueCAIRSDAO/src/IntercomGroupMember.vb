@@ -80,7 +80,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         Next
 
 
-        Dim aBuilder = New DAOBase.DisplayBuilderHelper
+        Dim aBuilder = New DisplayBuilderHelper
         Dim gp = New Search.Group()
         ' The caller's Ambiguous_GUID is carried in gp and scopes the lookup.
         gp.AmbiguousParentSearchGuid = modState.HashTable("Ambiguous_GUID")
@@ -207,7 +207,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
     ''' </summary>
     Public Sub GetDropDowns(ByVal ds As DataSet, ByVal switchGuid As Guid, ByVal p_modelState As ModelState)
         Dim DAO As New Common.Schema.IntercomGroupMember
-        Dim dropDownBuilder As New DAOBase.DropDowns(ds, DAO.TableName, m_UserPrivs, p_modelState)
+        Dim dropDownBuilder As New DropDowns(ds, DAO.TableName, m_UserPrivs, p_modelState)
         Dim gp = New Search.Group()
         gp.AmbiguousParentSearchGuid = switchGuid
 

@@ -174,7 +174,7 @@ Public Class NumberPlanListing
         Dim schemaDNBS As New Schema.View.DirectoryNumberBySwitch
         Dim schNpl As New Schema.NumberPlanListing
         Dim cmdBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
-        cmdBuilder.AddRawSQLText(String.Format("SELECT DISTINCT {0}, {1} From {2}", Schema.View.DirectoryNumberBySwitch.Fields.Number_Main, Schema.View.DirectoryNumberBySwitch.Fields.SwitchGUID, schemaDNBS.ViewName))
+        cmdBuilder.AddRawSQLText(String.Format("SELECT DISTINCT {0}, {1} From {2}", Schema.View.DirectoryNumberBySwitch.Fields.Directory_Number, Schema.View.DirectoryNumberBySwitch.Fields.SwitchGUID, schemaDNBS.ViewName))
         ' The GUID is a Guid value, so its text form is inlined. Only rows with status
         ' 'Assigned' are returned, one per distinct number and switch.
         cmdBuilder.AddRawSQLText(String.Format(" WHERE {0}='{1}' and {2}='Assigned'", Schema.View.DirectoryNumberBySwitch.Fields.NumberPlanGUID, numberPlanMainGuid, Schema.View.DirectoryNumberBySwitch.Fields.Status))
@@ -887,7 +887,7 @@ Public Class NumberPlanListing
             If rowCounter <> lastNumberPlanRow Then cmdBuilder.AddRawSQLText(" OR ")
         Next
         cmdBuilder.AddRawSQLText(") AND ")
-        cmdBuilder.AddSQLExpression(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Number_Main, False), "=", stripNumber, DbType.String)
+        cmdBuilder.AddSQLExpression(viewDNBSAS.Fn(Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number, False), "=", stripNumber, DbType.String)
         cmdBuilder.AddRawSQLText(" AND ")
         ' Guid.Empty for the switch or site means the view column must be null, not "any".
         If switchGuid <> Guid.Empty Then

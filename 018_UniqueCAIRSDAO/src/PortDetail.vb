@@ -539,7 +539,7 @@ Public Class PortDetail
         daoCB.AddRawSQLText("SELECT * FROM PortDetail WHERE ")
         daoCB.AddSQLExpression(SchemaLibrary.PortDetail.Fields.PortGroupGuid.ToString(), "=", portGroupGuid, DbType.Guid)
         daoCB.AddRawSQLText(" AND ")
-        daoCB.AddSQLExpression(SchemaLibrary.PortDetail.Fields.AutoSync.ToString(), "=", False, DbType.Boolean) 'False = Yes.
+        daoCB.AddSQLExpression(SchemaLibrary.PortDetail.Fields.Do_Not_Sync.ToString(), "=", False, DbType.Boolean) 'False = Yes.
         Dim dt As DataTable = Nothing
         DataTableLoader.FillTable(dt, daoHelper, daoCB.BuildDbCommand(True))
         ' The table is named "PortDetail" here for the same reason as in DoRealListByGroup.
@@ -591,11 +591,11 @@ Public Class PortDetail
         ' loop goes on to the next row.
         For i = 0 To dt.Rows.Count - 1
             Try
-                If CInt(dt.Rows(i).Item("Record_State")) = Common.Schema.SwitchSyncProject.SwitchSyncType.NotInCairs Then
+                If CInt(dt.Rows(i).Item("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS Then
                     DoNotInCAIRS(dt.Rows(i))
-                ElseIf CInt(dt.Rows(i).Item("Record_State")) = Common.Schema.SwitchSyncProject.SwitchSyncType.NotInSwitch Then
+                ElseIf CInt(dt.Rows(i).Item("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch Then
                     DoNotInSwitch(dt.Rows(i))
-                ElseIf CInt(dt.Rows(i).Item("Record_State")) = Common.Schema.SwitchSyncProject.SwitchSyncType.OutOfSync Then
+                ElseIf CInt(dt.Rows(i).Item("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync Then
                     DoOutOfSync(dt.Rows(i))
                 End If
                 ' Reached for any Record_State, including one that matches none of the three
@@ -635,7 +635,7 @@ Public Class PortDetail
                     columnKey = String.Concat(schPortDetail.TableName, "GUID")
                 End If
 
-                If columnKey = SchemaLibrary.PortDetail.Fields.Status.ToString() Then
+                If columnKey = SchemaLibrary.SwitchSyncCommonFields.Status.ToString() Then
                     If [record](columnKey) Is System.DBNull.Value Then
                         ' A NULL Status becomes byte 0. Other columns copy DBNull through
                         ' unchanged.

@@ -118,7 +118,7 @@ Public Class PortGroup
     ''' </summary>
     Private Function DoListPortSummaryByType_GetPortPrefixLength(ByVal switchGuid As Guid, ByVal isDetailed As Boolean) As Byte
         Dim schSwitch As New Schema.Switch
-        Dim switchSrch As New Unique.Utilities.Search.Item(schSwitch.Fn(Schema.Switch.Fields.SW_TABLE_GUID), "=", switchGuid, DbType.Guid)
+        Dim switchSrch As New Unique.Utilities.Search.Item(schSwitch.Fn(Schema.Switch.Fields.GUID), "=", switchGuid, DbType.Guid)
         Dim tbl As DataTable = MyBase.DoSelectWithoutDisplay(schSwitch.TableName, switchSrch)
 
         Dim hlprSwitch As New Common.Helpers.Switch.Main(schSwitch, tbl)

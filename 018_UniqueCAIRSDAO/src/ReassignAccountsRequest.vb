@@ -77,7 +77,7 @@ Public Class ReassignAccountsRequest
                 End If
 
                 'Update Reassign Request Status
-                myPassInfo.BulkValues.Status = DTO.Table.SwitchRequest.ProcessStatus.Processing
+                myPassInfo.BulkValues.Status = DTO.Table.SwitchRequest.ProcessStatus.InProcess
                 ' The Processing status is saved before any account is touched, so this request
                 ' has already left the pending set if processing fails.
                 DoUpdateWithoutDisplay(helpReassignRqst.Table)
@@ -117,7 +117,7 @@ Public Class ReassignAccountsRequest
                 End With
 
                 'Update Reassign Request Status
-                myPassInfo.BulkValues.Status = DTO.Table.SwitchRequest.ProcessStatus.Processed
+                myPassInfo.BulkValues.Status = DTO.Table.SwitchRequest.ProcessStatus.Completed
                 DoUpdateWithoutDisplay(helpReassignRqst.Table)
             Next
         Finally
@@ -136,7 +136,7 @@ Public Class ReassignAccountsRequest
             .AddRawSQLText("SELECT * FROM ")
             .AddRawSQLText(schBilledAssignmentAccountsReassignRequest.TableName)
             .AddRawSQLText(" WHERE ")
-            .AddSQLExpression(schBilledAssignmentAccountsReassignRequest.Fn(BilledAssignmentAccountsReassignRequest.Fields.Status), "=", DTO.Table.SwitchRequest.ProcessStatus.notApplicable, System.Data.DbType.Byte)
+            .AddSQLExpression(schBilledAssignmentAccountsReassignRequest.Fn(BilledAssignmentAccountsReassignRequest.Fields.Status), "=", DTO.Table.SwitchRequest.ProcessStatus.NotExecuted, System.Data.DbType.Byte)
             .AddRawSQLText(" ORDER BY ")
             .AddRawSQLText(schBilledAssignmentAccountsReassignRequest.Fn(BilledAssignmentAccountsReassignRequest.Fields.RequestDate))
             Using cmd As DbCommand = .BuildDbCommand(True)
@@ -195,8 +195,8 @@ Public Class ReassignAccountsRequest
             'Check to see if the service change affects the "billing" intervals    
             If Not IsAccountHistoryAffected(myPassInfo, acctValues) Then Continue For
             'When the ChargeType field is specified for reassign create a copy of the original account and attribute it to the specified charge type.
-            If myPassInfo.BulkValues.NewChargeType <> DTO.Table.BilledAssignmentAccounts.ChargeType.unspecified Then
-                If acctValues.ChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.unspecified Then
+            If myPassInfo.BulkValues.NewChargeType <> DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then
+                If acctValues.ChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then
                     ReassignAccounts_SingleRec_CopyAccount(acctValues, helpSchAccounts, myPassInfo, actualStartDate)
                 End If
             End If
@@ -228,11 +228,11 @@ Public Class ReassignAccountsRequest
         'Copy Account for each charge type
         Dim excludedChargeType As DTO.Table.BilledAssignmentAccounts.ChargeType = myPassInfo.BulkValues.NewChargeType
 
-        ReassignAccounts_SingleRec_CopyAccount_Create(acctValues, helpSchAccounts, excludedChargeType, DTO.Table.BilledAssignmentAccounts.ChargeType.Usage, actualStartDate)
-        ReassignAccounts_SingleRec_CopyAccount_Create(acctValues, helpSchAccounts, excludedChargeType, DTO.Table.BilledAssignmentAccounts.ChargeType.Service, actualStartDate)
+        ReassignAccounts_SingleRec_CopyAccount_Create(acctValues, helpSchAccounts, excludedChargeType, DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges, actualStartDate)
+        ReassignAccounts_SingleRec_CopyAccount_Create(acctValues, helpSchAccounts, excludedChargeType, DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges, actualStartDate)
         'Number
         If InStr(myPassInfo.BulkValues.ReassignParameters, "Item_Type:(=""Number"")") > 0 Then
-            ReassignAccounts_SingleRec_CopyAccount_Create(acctValues, helpSchAccounts, excludedChargeType, DTO.Table.BilledAssignmentAccounts.ChargeType.Number, actualStartDate)
+            ReassignAccounts_SingleRec_CopyAccount_Create(acctValues, helpSchAccounts, excludedChargeType, DTO.Table.BilledAssignmentAccounts.ChargeType.DirectoryLineCharge, actualStartDate)
         End If
 
     End Sub
@@ -346,7 +346,7 @@ Public Class ReassignAccountsRequest
                                                             ByVal billedAssignmentSegmentAssocHelper As BilledAssignmentSegmentAssocHelper,
                                                             ByVal segmentHelper As SegmentHelper)
         If ConvHelper.TryBoolean(SystemSettings.GetSystemSetting("Fill Organization from Call Accounts"), False) Then
-            If myPassInfo.BulkValues.NewChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.unspecified OrElse myPassInfo.BulkValues.NewChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.Service Then
+            If myPassInfo.BulkValues.NewChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges OrElse myPassInfo.BulkValues.NewChargeType = DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges Then
                 Dim organizationGuid As Guid = myPassInfo.BulkValues.NewOrganizationGUID
                 Dim billedAssignmentGuid As Guid = myPassInfo.BilledAssignmentGuid
                 Dim rowGuid As Guid

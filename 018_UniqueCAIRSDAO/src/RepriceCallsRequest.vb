@@ -1607,7 +1607,7 @@ Public Class RepriceCallsRequest
 
 
         'this is getting logged since we will only log the unique reason once.
-        m_serviceLog.UpdateMessage("One or more calls could not be repriced: " + reason, NotificationLevel.Exception, True)
+        m_serviceLog.UpdateMessage("One or more calls could not be repriced: " + reason, NotificationLevel.None, True)
     End Sub
 
     Private hsReasonForFailure As New HashSet(Of String)
@@ -2003,7 +2003,7 @@ Public Class RepriceCallsRequest
         myCmdSystemSettings.settingName = "Billing_Interval"
         Dim o_BillingInterval As Object = myCmdSystemSettings.ExecuteScalar()
         If o_BillingInterval Is Nothing Then
-            m_BillingInterval = BillingInterval.None
+            m_BillingInterval = BillingInterval.OneSecondBilling
         Else
             m_BillingInterval = CType(o_BillingInterval, BillingInterval)
         End If
@@ -2175,14 +2175,14 @@ Public Class RepriceCallsRequest
     ''' </summary>
     Private Function ModifyDuration_BillingIncrement(callDurationInSeconds As Double, billing_Interval As BillingInterval) As Double
 
-        If billing_Interval = BillingInterval.None Then
+        If billing_Interval = BillingInterval.OneSecondBilling Then
             Return callDurationInSeconds
         End If
 
         Dim int_remainder As Double
 
         Select Case billing_Interval
-            Case BillingInterval.Chunk
+            Case BillingInterval.SixSecondBilling
 
                 ' Chunk rounds up to the next multiple of 6 seconds. 75 Mod 6 = 3, so 75
                 ' becomes 78. Mod on Double keeps fractions, so 75.5 also becomes 78.
@@ -2192,7 +2192,7 @@ Public Class RepriceCallsRequest
                     callDurationInSeconds = (6 - int_remainder) + callDurationInSeconds
                 End If
 
-            Case BillingInterval.Minute
+            Case BillingInterval.PerMinuteBilling
 
                 ' Minute rounds up to the next whole minute. 61 becomes 120, and 120 stays
                 ' 120.

@@ -93,8 +93,8 @@ Public Class FeatureKeyMap
             If guidParent <> Guid.Empty Then
                 retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMap.List", m_UserPrivs, guidParent, fkm.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID), Nothing, modState, Nothing)
             ElseIf SwitchType <> -1 Then
-                Dim search As New Search.Group(Search.SearchOperator.[And])
-                search.AddItemToSearch(New Search.Item(fkm.Fn(Schema.FeatureKeyMap.Fields.switch_Type), "=", SwitchType, DbType.Int32, "", Search.SimpleSqlFunctionType.None))
+                Dim search As New Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
+                search.AddItemToSearch(New Search.Item(fkm.Fn(Schema.FeatureKeyMap.Fields.switch_Type), "=", SwitchType, DbType.Int32, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
                 retDs = MyBase.DoList_WithSearch(modState, search)
 
             Else

@@ -305,8 +305,8 @@ Partial Public Class SwitchSync
     ' Requires at least one row. Only the first row is marked Completed.
     dr = dtSwitchSyncLog_EWSD.Rows(0)
 
-    dr.Item(syncLogSchema.Fn(Schema.SwitchSyncLog_EWSD.Fields.CaseStatus)) = DTO.Table.SwitchRequest.ProcessStatus.Completed
-    dr.Item(syncLogSchema.Fn(Schema.SwitchSyncLog_EWSD.Fields.CaseDetails)) = SyncDetails
+    dr.Item(syncLogSchema.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncStatus)) = DTO.Table.SwitchRequest.ProcessStatus.Completed
+    dr.Item(syncLogSchema.Fn(Schema.SwitchSyncLog_EWSD.Fields.SyncDetails)) = SyncDetails
 
     UpdateSwitchSyncLog_EWSDTable(dtSwitchSyncLog_EWSD)
 

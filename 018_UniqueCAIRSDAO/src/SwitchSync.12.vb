@@ -140,7 +140,7 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.GUID), "=", Guid.Empty, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.BilledAssignmentGUID), "=", Guid.Empty, DbType.Guid)
     Return sb.BuildDbCommand(True)
   End Function
 
@@ -179,7 +179,7 @@ Partial Public Class SwitchSync
     Dim sb As New DAOHelper.DAOCommandBuilder(doHelper)
     sb.AddRawSQLText("SELECT * From " & tb.TableName)
     sb.AddRawSQLText(" WHERE ")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.GUID), "=", Guid.Empty, DbType.Guid)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.BilledAssignmentGUID), "=", Guid.Empty, DbType.Guid)
     Return sb.BuildDbCommand(True)
   End Function
 

@@ -67,7 +67,7 @@ Partial Public Class SwitchSync
 
         builder.AddRawSQLText("SELECT * From " & rec.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchGUID), "=", Guid.Empty, DbType.Guid)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchFeatureSoftwareAssociation.Fields.Software_Load_GUID), "=", Guid.Empty, DbType.Guid)
 
         Return builder.BuildDbCommand(True)
     End Function
@@ -248,7 +248,7 @@ Partial Public Class SwitchSync
 
         builder.AddRawSQLText("SELECT * FROM " & rec.TableName)
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_RemoteDN.Fields.GUID), "=", Guid.Empty, DbType.Guid)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_RemoteDN.Fields.SwitchGUID), "=", Guid.Empty, DbType.Guid)
 
         Return builder.BuildDbCommand(True)
     End Function

@@ -412,7 +412,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddRawSQLText(" WHERE ")
 		' Now is taken when the command is built. A command kept and run later compares
 		' against that earlier moment.
-		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncSchedule.Fields.ScheduleDateTime, False), "<", Now, DbType.Date)
+		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncSchedule.Fields.NextDateTime, False), "<", Now, DbType.Date)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 	'builds a query to return all schedules on a switch, ordered by hour

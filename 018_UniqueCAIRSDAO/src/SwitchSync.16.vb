@@ -243,7 +243,7 @@ Partial Public Class SwitchSync
         ocb = New DAOHelper.DAOCommandBuilder(doHelper)
         ocb.AddRawSQLText("SELECT * From " & tblIntercomGroupsBySet.ViewName)
         ocb.AddRawSQLText(" WHERE ")
-        ocb.AddSQLExpression(tblIntercomGroupsBySet.Fn(Schema.View.IntercomGroupsBySet.Fields.SetGUID), "=", setGUID, DbType.Guid)
+        ocb.AddSQLExpression(tblIntercomGroupsBySet.Fn(Schema.View.IntercomGroupsBySet.Fields.GUID), "=", setGUID, DbType.Guid)
         ' ORDER BY must come after the WHERE condition. Any further filter has to be inserted
         ' above this line, not appended after it.
         ocb.AddRawSQLText(" ORDER BY " & tblIntercomGroupsBySet.Fn(Schema.View.IntercomGroupsBySet.Fields.Button_Number))
@@ -295,7 +295,7 @@ Partial Public Class SwitchSync
         ocb = New DAOHelper.DAOCommandBuilder(doHelper)
         ocb.AddRawSQLText("SELECT * From " & tblOfficeHuntGroupMemberView.ViewName)
         ocb.AddRawSQLText(" WHERE ")
-        ocb.AddSQLExpression(tblOfficeHuntGroupMemberView.Fn(Schema.View.OfficeHuntGroupMemberView.Fields.DirectoryLineGUID), "=", directoryLineGUID, DbType.Guid)
+        ocb.AddSQLExpression(tblOfficeHuntGroupMemberView.Fn(Schema.View.OfficeHuntGroupMemberView.Fields.NumberDirectoryLineGUID), "=", directoryLineGUID, DbType.Guid)
 
         command = ocb.BuildDbCommand(True)
         Return command

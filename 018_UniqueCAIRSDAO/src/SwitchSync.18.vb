@@ -269,7 +269,7 @@ Partial Public Class SwitchSync
 
         ' A MonthlyPartType other than 0 or 1 returns useThisDate unchanged.
         If monthlyPartType = 0 Then 'Day of every X month(s)
-            Dim dayNumber As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthlyDayDay))
+            Dim dayNumber As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthDayNumber))
 
             ' Compares with <, unlike the daily loop, so a time equal to Now is kept. A start
             ' already later than Now is returned unchanged even if its day is not

@@ -610,13 +610,13 @@ Partial Public Class SwitchSync
         command.AddRawSQLText(" WHERE ")
         command.AddSQLExpression(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.SwitchGUID), "=", switchGUID, Data.DbType.Guid)
         command.AddRawSQLText(" AND (")
-        command.AddRawSQLText(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.DialPlanPrefix))
+        command.AddRawSQLText(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.Cairs_Prefix))
         command.AddRawSQLText(" IS NOT NULL )")
         command.AddRawSQLText(" AND (")
-        command.AddRawSQLText(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.DialPlanPrefixAdd))
+        command.AddRawSQLText(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.Switch_Prefix))
         command.AddRawSQLText(" IS NOT NULL )")
         command.AddRawSQLText(" AND (")
-        command.AddRawSQLText(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.NumberOfDigitsDialed))
+        command.AddRawSQLText(s.Fn(Schema.View.NumberPlanMainBySwitch.Fields.Base_Digits))
         command.AddRawSQLText(" IS NOT NULL )")
         Return command.BuildDbCommand
     End Function

@@ -60,7 +60,7 @@ Partial Public Class SwitchSync
             Dim portorExp As New Unique.Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
             For Each row As DataRow In portGroupList.Rows
 
-                Dim portGroupGUID As Guid = CType(row(portGroupSchema.Fn(Schema.PortGroup.Fields.V5Guid, False)), Guid)
+                Dim portGroupGUID As Guid = CType(row(portGroupSchema.Fn(Schema.PortGroup.Fields.GUID, False)), Guid)
                 portorExp.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortDetail.Fields.PortGroupGUID.ToString(), "=", portGroupGUID, DbType.Guid, ""))
             Next
             mainGroup.AddGroupToSearch(portorExp)

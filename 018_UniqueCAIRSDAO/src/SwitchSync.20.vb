@@ -382,7 +382,7 @@ Partial Public Class SwitchSync
 		' them.
 		DBCommand.AddSQLExpression(SwitchSyncCommonFields.Record_State.ToString, "=", 1, DbType.Int32)
 		DBCommand.AddRawSQLText(" AND ")
-		DBCommand.AddSQLExpression(SwitchSyncCommonFields.ParentGUID.ToString, "=", syncProjectGuid, DbType.Guid)
+		DBCommand.AddSQLExpression(SwitchSyncCommonFields.SyncProjectGUID.ToString, "=", syncProjectGuid, DbType.Guid)
 
 		' AllRecords adds no SyncState filter. UniqueRecordsOnly and NonUniqueRecordsOnly
 		' split the same row set on SyncState = Unique.

@@ -274,7 +274,7 @@ Public Partial Class SwitchSync
         drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.GUID)) = groupGuid
         drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.SwitchGUID)) = SwitchGUID
         drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.Port_Group_Name)) = "IMPORT"
-        drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.DisplayName)) = "IMPORT"
+        drPortGroup(cairsPortDetail.Fn(Schema.PortGroup.Fields.Port_Group_Name)) = "IMPORT"
         dtcairsPortGroup.Rows.Add(drPortGroup)
 
         SaveNewImportGroup(dtcairsPortGroup)
@@ -503,7 +503,7 @@ Public Partial Class SwitchSync
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.Date_Time)) = Now()
             drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.User_Name)) = dtUser.UserName
 
-            drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.NewValue)) = NewValue
+            drSwitchSyncLogdetail(SwitchSyncLog.Fn(Schema.SwitchSyncImportLog.Fields.DataImported)) = NewValue
             dtSwitchLogData.Rows.Add(drSwitchSyncLogdetail)
             ' Marks the sync row as applied. It is saved back with the other rows after the loop.
             drSwitchSync(cairsPortsData.Fn(Schema.SwitchSync_EWSD_Port.Fields.InDumpFile)) = True

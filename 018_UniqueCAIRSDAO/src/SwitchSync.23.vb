@@ -76,12 +76,12 @@ Partial Public Class SwitchSync
       '--record.exist = get featureGUID
       If dtSwFeature.Rows.Count > 0 Then
         rowSwFeature = dtSwFeature.Rows(0)
-        switchFeatureCodeGUID = CType(rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.FeatureGUID, False)), Guid)
+        switchFeatureCodeGUID = CType(rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.GUID, False)), Guid)
       Else
         '--new record = create then get featureGUID
         switchFeatureCodeGUID = Guid.NewGuid()
         rowSwFeature = dtSwFeature.NewRow()
-        rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.FeatureGUID, False)) = switchFeatureCodeGUID
+        rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.GUID, False)) = switchFeatureCodeGUID
         rowSwFeature(swFSchema.Fn(Schema.SwitchFeature.Fields.Feature_Name, False)) = FeatureNo
         dtSwFeature.Rows.Add(rowSwFeature)
         ' The feature row is saved before the code row that points at its GUID.
@@ -146,7 +146,7 @@ Partial Public Class SwitchSync
         '--record the fofkm data and get fkmGUID
         rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)) = fkmGUID
         rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID, False)) = switchGUID
-        rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.KeyPressed, False)) = KeyPressed
+        rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.Feature_Key_Map, False)) = KeyPressed
         dtFKM.Rows.Add(rowFKM)
         ' The key map is saved before the index row that references fkmGUID.
         Me.UpdateFeatureKeyMapTable(dtFKM)
@@ -314,7 +314,7 @@ Partial Public Class SwitchSync
         Dim dtFKMFM As DataTable = GetFkmFeatureManufacturerView_SwitchType_ManufacturerFeatureName(switchType, FeatureNo)
         If dtFKMFM.Rows.Count > 0 Then
           Dim fkmfmRow As DataRow = dtFKMFM.Rows(0)
-          fkmManufacturer_FeatureName = CType(fkmfmRow(fkmManufacturerSchema.Fn(Schema.View.FkmFeatureManufacturer.Fields.CommonlyUsedFeatureName)), String)
+          fkmManufacturer_FeatureName = CType(fkmfmRow(fkmManufacturerSchema.Fn(Schema.View.FkmFeatureManufacturer.Fields.Feature_Name)), String)
         Else
           ' With no view row, the feature number itself serves as the common name.
           fkmManufacturer_FeatureName = FeatureNo
@@ -333,11 +333,11 @@ Partial Public Class SwitchSync
           dtSwFT = GetSwitchFeature_FeatureName(fkmManufacturer_FeatureName)
           If dtSwFT.Rows.Count > 0 Then
             rowSwFeature = dtSwFT.Rows(0)
-            featureGUID = CType(rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.FeatureGUID, False)), Guid)
+            featureGUID = CType(rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.GUID, False)), Guid)
           Else
             featureGUID = Guid.NewGuid()
             rowSwFeature = dtSwFT.NewRow()
-            rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.FeatureGUID, False)) = featureGUID
+            rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.GUID, False)) = featureGUID
             rowSwFeature(swfSchema.Fn(Schema.SwitchFeature.Fields.Feature_Name, False)) = fkmManufacturer_FeatureName
             dtSwFT.Rows.Add(rowSwFeature)
 
@@ -372,7 +372,7 @@ Partial Public Class SwitchSync
           fkmGUID = Guid.NewGuid()
           rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.GUID, False)) = fkmGUID
           rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.RelatedSwitchGUID, False)) = switchGUID
-          rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.KeyPressed, False)) = KeyPressed
+          rowFKM(fkmSchema.Fn(Schema.FeatureKeyMap.Fields.Feature_Key_Map, False)) = KeyPressed
 
           dtFKM.Rows.Add(rowFKM)
           Me.UpdateFeatureKeyMapTable(dtFKM)

@@ -480,7 +480,7 @@ Partial Public Class SwitchSync
             ' The billed DevName column takes the directory number, not the port name.
             ' Effective shares _now with the final call.
             drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.DevName)) = DirNum
-            drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.Type_GUID)) = Global.Unique.DTO.Table.BilledAssignment.ItemType.SetDevice
+            drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.Type_GUID)) = Global.Unique.DTO.Table.BilledAssignment.ItemType.SetMain
             drBilledAssign.Item(nBilledAssignent.Fn(Common.Schema.BilledAssignment.Fields.Effective)) = _now
             dtBilledAssignment.Rows.Add(drBilledAssign)
 

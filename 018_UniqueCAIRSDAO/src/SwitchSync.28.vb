@@ -137,7 +137,7 @@ Partial Class SwitchSync
             callPickUpGroup_GUID = System.Guid.NewGuid
             drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.GUID)) = callPickUpGroup_GUID
             drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.SwitchGUID)) = Switch_GUID
-            drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.GroupName)) = groupNumber
+            drCallPickUpGroup(callPickUpGroup.Fn(Unique.CAIRS.Common.Schema.CallPickUpGroup.Fields.Call_Pickup_Name)) = groupNumber
             dtCallPickUpGroup.Rows.Add(drCallPickUpGroup)
             'add CallPickUpGroup table
             UpdateCallPickUpGroupTable(dtCallPickUpGroup)
@@ -367,7 +367,7 @@ Partial Class SwitchSync
                     drSwitchFeature = dtSwitchFeature.NewRow
                     switchFeature_GUID = System.Guid.NewGuid
                     drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.GUID)) = switchFeature_GUID
-                    drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.Feature)) = switchFeatureCode_ManufacturerFeatureName
+                    drSwitchFeature(switchFeature.Fn(Unique.CAIRS.Common.Schema.SwitchFeature.Fields.Feature_Name)) = switchFeatureCode_ManufacturerFeatureName
                     dtSwitchFeature.Rows.Add(drSwitchFeature)
                     UpdateSwitchFeatureTable(dtSwitchFeature)
                 End If
@@ -405,8 +405,8 @@ Partial Class SwitchSync
                 UpdateSwitchFeatureCodeTable(dtSwitchFeatureCode)
 
                 drSwitchFeatureSoftwareAssociation = dtSwitchFeatureSoftwareAssociation.NewRow
-                drSwitchFeatureSoftwareAssociation(switchFeatureSoftwareAssociation.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.SoftwareBase_GUID)) = SoftwareBase_GUID
-                drSwitchFeatureSoftwareAssociation(switchFeatureSoftwareAssociation.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.SwitchFeatureCode_GUID)) = switchFeatureCode_GUID
+                drSwitchFeatureSoftwareAssociation(switchFeatureSoftwareAssociation.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Software_Load_GUID)) = SoftwareBase_GUID
+                drSwitchFeatureSoftwareAssociation(switchFeatureSoftwareAssociation.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID)) = switchFeatureCode_GUID
                 dtSwitchFeatureSoftwareAssociation.Rows.Add(drSwitchFeatureSoftwareAssociation)
                 UpdateSwitchFeatureSoftwareAssociationTable(dtSwitchFeatureSoftwareAssociation)
 
@@ -460,7 +460,7 @@ Partial Class SwitchSync
             ' result throws here.
             drDirectoryLine = dtDirectoryLine.Rows(0)
             directoryLine_GUID = setMain_GUID
-            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryNumber_GUID)) = directoryNumber_GUID
+            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) = directoryNumber_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID)) = directoryLineProperties_GUID
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.HideNumberFromCallerID)) = hideNumberFromCallerID
             ' On update, the pilot is set only when it differs from the main device and is not
@@ -476,7 +476,7 @@ Partial Class SwitchSync
             drDirectoryLine = dtDirectoryLine.NewRow
             directoryLine_GUID = System.Guid.NewGuid
             drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID)) = directoryLine_GUID
-            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryNumber_GUID)) = directoryNumber_GUID
+            drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) = directoryNumber_GUID
             If pilotNumber_GUID <> Guid.Empty Then
                 drDirectoryLine(directoryLine.Fn(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.PilotNumber_DirectoryNumber_GUID)) = pilotNumber_GUID
             End If

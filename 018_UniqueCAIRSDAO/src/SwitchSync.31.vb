@@ -609,7 +609,7 @@ Partial Public Class SwitchSync
                 'set setDevice dir line for New member with pilot PilotdirHuntGroupMemberGUID in SwithcHuntGroup database
                 l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.PilotDirHuntGroupMemberGUID)) = l_setDeviceGUID
                 l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.SwitchGUID)) = l_SwitchGUID
-                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.HugGrpName)) = l_HuntGroupName
+                l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Name)) = l_HuntGroupName
                 'Leave CallOverflow column Null
                 l_swHGRow.Item(l_ObjSwithcHuntGroup.Fn(Common.Schema.SwitchHuntGroup.Fields.Imported)) = 1
 

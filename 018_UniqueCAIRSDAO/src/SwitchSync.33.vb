@@ -64,7 +64,7 @@ Partial Public Class SwitchSync
                     Dim row As DataRow = dt.NewRow
                     row("GUID") = newFeatureIndexGroupGUID
                     row("SwitchGUID") = SyncArgs.SwitchGuid
-                    row(Schema.FeatureKeyMap.Fields.Feature.ToString()) = sFeatureIndex
+                    row(Schema.FeatureKeyMap.Fields.Feature_Key_Map.ToString()) = sFeatureIndex
                     row(Schema.FeatureKeyMap.Fields.Switch_Type.ToString()) = CByte(Me.SwitchType)
                     dt.Rows.Add(row)
                     Dim ds As New DataSet
@@ -284,7 +284,7 @@ Partial Public Class SwitchSync
             ' DISTINCT drops repeated listing rows when the join matches a directory number more
             ' than once.
             cb.AddRawSQLText("SELECT DISTINCT " & numberPlanDN.TableName & ".* FROM " & numberPlanDN.TableName)
-            cb.AddRawSQLText(" INNER JOIN " & dnBySwitch.ViewName & " ON " & numberPlanDN.Fn(Schema.NumberPlanListing.Fields.DirectoryNumberGUID, True))
+            cb.AddRawSQLText(" INNER JOIN " & dnBySwitch.ViewName & " ON " & numberPlanDN.Fn(Schema.NumberPlanListing.Fields.GUID, True))
             cb.AddRawSQLText("=" & dnBySwitch.Fn(Schema.View.DirectoryNumberBySwitch.Fields.GUID, True) & " WHERE ")
             cb.AddRawSQLText(dnBySwitch.Fn(Schema.View.DirectoryNumberBySwitch.Fields.SwitchGUID, True) & " = ")
             cb.AddSQLParameter("SwitchGUID", switchGuid, DbType.Guid)

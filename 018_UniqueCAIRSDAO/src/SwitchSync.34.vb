@@ -378,7 +378,7 @@ Partial Public Class SwitchSync
 			'only want to check multi-appearance keys if there are at least 2 of the same directorynumber
 			Dim DirectoryListingKey As String = Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString
 			Dim DirectoryLineGuid As String = "DirectoryLineGUID"
-			Dim DirectoryLineGuidCAIRS As String = Common.Schema.DirectoryLine.Fields.DirectoryGUID.ToString
+			Dim DirectoryLineGuidCAIRS As String = Common.Schema.DirectoryLine.Fields.GUID.ToString
 			Dim recordstate As String = SwitchSyncCommonFields.Record_State.ToString
 			Dim processingstate As String = SwitchSyncCommonFields.Processing_State.ToString
 

@@ -241,7 +241,7 @@ Partial Public Class SwitchSync
 					Dim drNew As DataRow = dtHead.NewRow
 					drNew("GUID") = groupGuid
 					drNew(SyncSchema.SwitchHuntGroupHiPath.Fields.SwitchGUID.ToString) = SyncArgs.SwitchGuid
-					drNew(SyncSchema.SwitchHuntGroupHiPath.Fields.GroupID.ToString) = evalValue
+					drNew(SyncSchema.SwitchHuntGroupHiPath.Fields.Hunt_Group_Name.ToString) = evalValue
 
 					dtHead.Rows.Add(drNew)
 					Dim dsInsert As New DataSet
@@ -351,7 +351,7 @@ Partial Public Class SwitchSync
 		End Function
 
 		Protected Overrides Function GetFilterFields() As FilterFields
-			Return FilterFields.NewFilter(New String() {SyncSchema.SwitchSpeedDialGroupMember.Fields.SpeedDialID.ToString, SyncSchema.SwitchSpeedDialGroupMember.Fields.SwitchSpeedDialGroupGUID.ToString})
+			Return FilterFields.NewFilter(New String() {SyncSchema.SwitchSpeedDialGroupMember.Fields.Position.ToString, SyncSchema.SwitchSpeedDialGroupMember.Fields.SwitchSpeedDialGroupGUID.ToString})
 		End Function
 
 		''' <summary>
@@ -395,7 +395,7 @@ Partial Public Class SwitchSync
 					Dim drNewSpeedDialGroup As DataRow = dtSpeedDialGroups.NewRow
 					drNewSpeedDialGroup("GUID") = insertSDGGuid
 					drNewSpeedDialGroup(SyncSchema.SwitchSpeedDialGroup.Fields.SwitchGUID.ToString) = SyncArgs.SwitchGuid
-					drNewSpeedDialGroup(SyncSchema.SwitchSpeedDialGroup.Fields.GroupID.ToString) = speedDialGroupID
+					drNewSpeedDialGroup(SyncSchema.SwitchSpeedDialGroup.Fields.GroupNumber.ToString) = speedDialGroupID
 					dtSpeedDialGroups.Rows.Add(drNewSpeedDialGroup)
 					Dim dsToInsert As New DataSet
 					dsToInsert.Tables.Add(dtSpeedDialGroups)
@@ -662,7 +662,7 @@ Partial Public Class SwitchSync
 				cmd.AddRawSQLText("SELECT " & m_schConfiguredSetsView.Fn(SyncSchema.View.ConfiguredSets.Fields.TerminalGUID) & " FROM " & m_schConfiguredSetsView.ViewName)
 				cmd.AddRawSQLText(" WHERE ")
 				' SetMainGUID starts as Guid.Empty and is the only parameter, at index 0.
-				cmd.AddSQLExpression(m_schConfiguredSetsView.Fn(SyncSchema.View.ConfiguredSets.Fields.SetMainGUID), "=", Guid.Empty, DbType.Guid)
+				cmd.AddSQLExpression(m_schConfiguredSetsView.Fn(SyncSchema.View.ConfiguredSets.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
 				m_dbCmd = cmd.BuildDbCommand
 			End Sub

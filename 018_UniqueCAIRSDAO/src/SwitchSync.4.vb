@@ -190,7 +190,7 @@ Partial Public Class SwitchSync
         If dt.Rows.Count > 0 Then
             Dim dr As DataRow = dt.Rows(0)
             ' Only the first matching report row is used.
-            Dim resultdate As DateTime = CDate(dr(switchreport.Fn(Common.Schema.SwitchReports.Fields.Last_run_time, False)))
+            Dim resultdate As DateTime = CDate(dr(switchreport.Fn(Common.Schema.SwitchReports.Fields.Report_Date, False)))
             p_modelState.HashTable.Add("Date", resultdate)
             p_modelState.HashTable.Add("ErrorMsg", "")
         Else

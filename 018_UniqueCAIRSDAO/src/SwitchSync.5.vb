@@ -47,7 +47,7 @@ Partial Public Class SwitchSync
       Dim setguid As Guid = System.Guid.Empty
       ' Only the first set on the port is used. When the port has none, setguid stays Guid.Empty
       ' and is still passed to the lookup.
-      If dtRelatedSetMain.Rows.Count > 0 Then setguid = dtRelatedSetMain.Rows(0).Item(smTmp.Fn(smTmp.SetGUID))
+      If dtRelatedSetMain.Rows.Count > 0 Then setguid = dtRelatedSetMain.Rows(0).Item(smTmp.Fn(Common.Schema.SetMain.Fields.GUID))
       dtDefinitelyPort = GetDirectoryNumberAssigned_SetGUID(setguid)
     End If
 
@@ -55,38 +55,38 @@ Partial Public Class SwitchSync
       Dim sbTmp As New Schema.SetButton, dnlTmp As New Schema.DirectoryLine, nplTmp As New Schema.NumberPlanListing
       ' Only the first assignment is used; any further rows are ignored.
       Dim dr As DataRow = dtDefinitelyPort.Rows(0)
-      Dim directorylineguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.GUID))
-      Dim setmainguid As Guid = dr.Item(sbTmp.Fn(sbTmp.SetMainGUID))
-      Dim setbuttonguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.SetButtonGUID))
-      Dim directorylinepropertiesguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.DirectoryLinePropertiesGUID))
-      Dim numberplanlistingguid As Guid = dr.Item(dnlTmp.Fn(dnlTmp.NumberPlanListingGUID))
-      Dim dnTmp As String = dr.Item(nplTmp.Fn(nplTmp.Directory_Number))
+      Dim directorylineguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.GUID))
+      Dim setmainguid As Guid = dr.Item(sbTmp.Fn(Schema.SetButton.Fields.SetMainGUID))
+      Dim setbuttonguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.SetButtonGUID))
+      Dim directorylinepropertiesguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.DirLinePropsGUID))
+      Dim numberplanlistingguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID))
+      Dim dnTmp As String = dr.Item(nplTmp.Fn(Schema.NumberPlanListing.Fields.Directory_Number))
       Dim dtSetButton As DataTable = GetSetButton_GUID(setbuttonguid)
       ' These lookups must each return a row, because Rows(0) throws when the table is empty.
       Dim drSetButton As DataRow = dtSetButton.Rows(0)
-      Dim SetKey As Byte = drSetButton.Item(sbTmp.Fn(sbTmp.SetKey))
+      Dim SetKey As Byte = drSetButton.Item(sbTmp.Fn(Schema.SetButton.Fields.Button_Number))
       'Get PortGUID by SetMainGUID
       Dim smTmp As New Common.Schema.SetMain
       Dim dtSetMain As DataTable = GetSetMain_GUID(setmainguid)
       Dim drSetMain As DataRow = dtSetMain.Rows(0)
-      Dim portguid As Guid = drSetMain.Item(smTmp.Fn(smTmp.PortGUID))
-      Dim linegroupguid As Guid = drSetMain.Item(smTmp.Fn(smTmp.LineGroupGUID))
+      Dim portguid As Guid = drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.PortGUID))
+      Dim linegroupguid As Guid = drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.LineGroupGUID))
       Dim paginggroupguid As Guid = Guid.Empty
-      If drSetMain.Item(smTmp.Fn(smTmp.PagingGroupGUID)) IsNot DBNull.Value Then
-        paginggroupguid = drSetMain.Item(smTmp.Fn(smTmp.PagingGroupGUID))
+      If drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.PagingGroupGUID)) IsNot DBNull.Value Then
+        paginggroupguid = drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.PagingGroupGUID))
       End If
 
       Dim portguidactive As Guid = Guid.Empty
-      If drSetMain.Item(smTmp.Fn(smTmp.PortGUIDActive)) IsNot DBNull.Value Then
-        portguidactive = drSetMain.Item(smTmp.Fn(smTmp.PortGUIDActive))
+      If drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.PortGUIDActive)) IsNot DBNull.Value Then
+        portguidactive = drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.PortGUIDActive))
       End If
       Dim FeatureKeyMapGUID As Guid = Guid.Empty
-      If drSetMain.Item(smTmp.Fn(smTmp.FeatureKeyMapGUID)) IsNot DBNull.Value Then
-        FeatureKeyMapGUID = drSetMain.Item(smTmp.Fn(smTmp.FeatureKeyMapGUID))
+      If drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID)) IsNot DBNull.Value Then
+        FeatureKeyMapGUID = drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID))
       End If
       Dim VoiceMailPilotNumber As String = ""
-      If drSetMain.Item(smTmp.Fn(smTmp.VoiceMailPilotNumber)) IsNot DBNull.Value Then
-        VoiceMailPilotNumber = drSetMain.Item(smTmp.Fn(smTmp.VoiceMailPilotNumber))
+      If drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.VoiceMailPilotNumber)) IsNot DBNull.Value Then
+        VoiceMailPilotNumber = drSetMain.Item(smTmp.Fn(Common.Schema.SetMain.Fields.VoiceMailPilotNumber))
       End If
 
       'Get Information from Alerting
@@ -94,31 +94,31 @@ Partial Public Class SwitchSync
       Dim dtAlert As DataTable = GetDirectoryLineProperties_GUID(directorylinepropertiesguid)
       Dim drAlert As DataRow = dtAlert.Rows(0)
       Dim AlertGroupGUID As Guid = Guid.Empty
-      If drAlert.Item(dlpTmp.Fn(dlpTmp.AlertGroupGUID)) IsNot DBNull.Value Then
-        AlertGroupGUID = drAlert.Item(dlpTmp.Fn(dlpTmp.AlertGroupGUID))
+      If drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.AlertGroupGUID)) IsNot DBNull.Value Then
+        AlertGroupGUID = drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.AlertGroupGUID))
       End If
       Dim SelectedAlertGroupGUID As Guid = Guid.Empty
-      If drAlert.Item(dlpTmp.Fn(dlpTmp.SelectedAlertGroupGUID)) IsNot DBNull.Value Then
-        SelectedAlertGroupGUID = drAlert.Item(dlpTmp.Fn(dlpTmp.SelectedAlertGroupGUID))
+      If drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.SelectedAlertGroupGUID)) IsNot DBNull.Value Then
+        SelectedAlertGroupGUID = drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.SelectedAlertGroupGUID))
       End If
       Dim AnnouncementMessageGUID As Guid = Guid.Empty
-      If drAlert.Item(dlpTmp.Fn(dlpTmp.AnnouncementMessageGUID)) IsNot DBNull.Value Then
-        AnnouncementMessageGUID = drAlert.Item(dlpTmp.Fn(dlpTmp.AnnouncementMessageGUID))
+      If drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.AnnouncementMessageGUID)) IsNot DBNull.Value Then
+        AnnouncementMessageGUID = drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.AnnouncementMessageGUID))
       End If
       Dim ScheduleProfileGUID As Guid = Guid.Empty
-      If drAlert.Item(dlpTmp.Fn(dlpTmp.ScheduleProfileGUID)) IsNot DBNull.Value Then
-        ScheduleProfileGUID = drAlert.Item(dlpTmp.Fn(dlpTmp.ScheduleProfileGUID))
+      If drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.ScheduleProfileGUID)) IsNot DBNull.Value Then
+        ScheduleProfileGUID = drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.ScheduleProfileGUID))
       End If
       Dim RoutingDestination As String = ""
-      If drAlert.Item(dlpTmp.Fn(dlpTmp.RoutingDestination)) IsNot DBNull.Value Then
-        RoutingDestination = drAlert.Item(dlpTmp.Fn(dlpTmp.RoutingDestination))
+      If drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.RoutingDestination)) IsNot DBNull.Value Then
+        RoutingDestination = drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.RoutingDestination))
       End If
       ' A null DisplayPosition stays 0.
       Dim DisplayPosition As Integer
-      If drAlert.Item(dlpTmp.Fn(dlpTmp.DisplayPosition)) IsNot DBNull.Value Then
-        DisplayPosition = drAlert.Item(dlpTmp.Fn(dlpTmp.DisplayPosition))
+      If drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.DisplayPosition)) IsNot DBNull.Value Then
+        DisplayPosition = drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.DisplayPosition))
       End If
-      Dim DisplayName As String = ObjectToCStr(drAlert.Item(dlpTmp.Fn(dlpTmp.DisplayName)))
+      Dim DisplayName As String = ObjectToCStr(drAlert.Item(dlpTmp.Fn(Schema.DirectoryLineProperties.Fields.DisplayName)))
 
       'Get port card and number of the active port
       Dim PortCard As String = ""
@@ -131,8 +131,8 @@ Partial Public Class SwitchSync
         Dim dtPortForSetButton As DataTable = GetPortDetail_PortGUID(portguidactive)
         If dtPortForSetButton.Rows.Count > 0 Then
           Dim drPortForSetButton As DataRow = dtPortForSetButton.Rows(0)
-          PortCard = drPortForSetButton.Item(pdTmp.Fn(pdTmp.Card_Name))
-          PortNumber = drPortForSetButton.Item(pdTmp.Fn(pdTmp.PortNumber))
+          PortCard = drPortForSetButton.Item(pdTmp.Fn(Schema.PortDetail.Fields.Card_Name))
+          PortNumber = drPortForSetButton.Item(pdTmp.Fn(pdTmp.Fields.DisplayPortNumber))
         End If
       End If
       Dim ACD As String = ""
@@ -141,7 +141,7 @@ Partial Public Class SwitchSync
         Dim dtACDItem As DataTable = GetFeatureKeyMap_FKMGUID(FeatureKeyMapGUID)
         If dtACDItem.Rows.Count > 0 Then
           Dim drACDItem As DataRow = dtACDItem.Rows(0)
-          ACD = drACDItem.Item(fkmTmp.Fn(fkmTmp.ACDGroup))
+          ACD = drACDItem.Item(fkmTmp.Fn(fkmTmp.Fields.ACDGroup))
         End If
       End If
 
@@ -153,13 +153,13 @@ Partial Public Class SwitchSync
       Dim InterComgroupString As String = ""
       If dtInterCom.Rows.Count > 0 Then
         Dim drInterCom As DataRow = dtInterCom.Rows(0)
-        InterComgroupGUID = drInterCom.Item(igmTmp.Fn(igmTmp.IntercomGroupGUID))
-        Dim PortIntercomID As Byte = drInterCom.Item(igmTmp.Fn(igmTmp.PortIntercomID))
+        InterComgroupGUID = drInterCom.Item(igmTmp.Fn(Schema.IntercomGroupMember.Fields.IntercomGroupGUID))
+        Dim PortIntercomID As Byte = drInterCom.Item(igmTmp.Fn(igmTmp.Fields.PortIntercomID))
         Dim igTmp As New Schema.IntercomGroup
         Dim dtIG As DataTable = GetIntercomGroup_IntercomGroupGUID(InterComgroupGUID)
         ' The group lookup must return a row once a membership exists.
         Dim drIG As DataRow = dtIG.Rows(0)
-        strIntercomgroup_GUID = drIG.Item(igTmp.Fn(igTmp.IntercomGroupID))
+        strIntercomgroup_GUID = drIG.Item(igTmp.Fn(igTmp.Fields.IntercomGroupID))
         ' The intercom string is key, group ID and, when nonzero, the port intercom ID. For
         ' example, key 3, group "12" and ID 5 give "3-12-5"; with ID 0 it is "3-12".
         InterComgroupString = SetKey & "-" & strIntercomgroup_GUID
@@ -175,11 +175,11 @@ Partial Public Class SwitchSync
       Dim CallPickUpGroup As String = ""
       If dtCallPickGrpMbr.Rows.Count > 0 Then
         Dim drCallPickGrpMbr As DataRow = dtCallPickGrpMbr.Rows(0)
-        cpugGUID = drCallPickGrpMbr.Item(cpugmTmp.Fn(cpugmTmp.CallPickUpGroupGUID))
+        cpugGUID = drCallPickGrpMbr.Item(cpugmTmp.Fn(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID))
         Dim cpugTmp As New Schema.CallPickUpGroup
         Dim dtCallPickGrp As DataTable = GetCallPickUpGroup_CallPickUpGroupGUID(cpugGUID)
         Dim drCallPickUp As DataRow = dtCallPickGrp.Rows(0)
-        CallPickUpGroup = CStr(drCallPickUp.Item(cpugTmp.Fn(cpugTmp.CallPickGroupNumber)))
+        CallPickUpGroup = CStr(drCallPickUp.Item(cpugTmp.Fn(cpugTmp.Fields.Pickup_Group_Number)))
       End If
 
 
@@ -199,16 +199,16 @@ Partial Public Class SwitchSync
         ' Entries are joined with commas in row order. For example, codes "A" and "B" with
         ' parameters "1" and "" give "A-1,B".
         For Each drSBFeatures As DataRow In dtSBFeatures.Rows
-          SwitchFeatureString = drSBFeatures.Item(sbfTmp.Fn(sbfTmp.FeatureParameter))
-          Dim featureguid As Guid = drSBFeatures.Item(sbfTmp.Fn(sbfTmp.SwitchFeatureGUID))
+          SwitchFeatureString = drSBFeatures.Item(sbfTmp.Fn(sbfTmp.Fields.feature_value))
+          Dim featureguid As Guid = drSBFeatures.Item(sbfTmp.Fn(Schema.SetButtonFeatures.Fields.SwitchFeatureGUID))
           Dim dtSwitchFeature As DataTable = GetSwitchFeature_GUID(featureguid)
           Dim drSwitchFeature As DataRow = dtSwitchFeature.Rows(0)
-          FeatureCode = drSwitchFeature.Item(sfTmp.Fn(sfTmp.FeatureCode))
+          FeatureCode = drSwitchFeature.Item(sfTmp.Fn(sfTmp.Fields.Feature_Name))
           Dim dtSwitchFeatureCode As DataTable = GetSwitchFeatureCode_FeatureGUID(featureguid)
           For Each drSwitchFeatureCode As DataRow In dtSwitchFeatureCode.Rows
             'GetSwitchFeatureParameter From SwitchFeatureCode
-            FeatureParam = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.FeatureDeactivateCode)) 'SwitchFeatureLabel to Switch Feature deactivate code
-            PortType = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.PortType))
+            FeatureParam = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.Fields.Delete_Feature_Code)) 'SwitchFeatureLabel to Switch Feature deactivate code
+            PortType = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.Fields.CardType))
             ' The code row kept is the first whose PortType equals a nonzero PortNumber;
             ' otherwise the loop runs out and the last row's deactivate code and PortType win.
             ' With no active port, PortNumber is 0, so the last row always wins.
@@ -304,7 +304,7 @@ Partial Public Class SwitchSync
       Dim sgPortGroup As New Search.Group(Search.SearchOperator.Or)
 
       For Each dr As DataRow In dtPortGroup.Rows
-        Dim portGroupGUID As Guid = dr.Item(pg.Fn(pg.PortGroupGUID))
+        Dim portGroupGUID As Guid = dr.Item(pg.Fn(pg.Fields.GUID))
         sgPortGroup.AddItemToSearch(New Search.Item(Schema.PortDetail.Fields.PortGroupGUID.ToString(), "=", portGroupGUID, DbType.Guid))
       Next
 
@@ -357,7 +357,7 @@ Partial Public Class SwitchSync
       Dim sgKeyFeatureManufacturer As New Search.Group
       ' The manufacturer lookup is keyed on the EWSD switch type and button prefix, not on
       ' switchGUID, so it is not limited to this switch.
-      sgKeyFeatureManufacturer.AddItemToSearch(New Search.Item(Schema.View.FkmFeatureManufacturer.Fields.SwitchDTID.ToString(), "=", Unique.DTO.Table.Switch.SwitchType.EWSD, DbType.Int16))
+      sgKeyFeatureManufacturer.AddItemToSearch(New Search.Item(Schema.View.FkmFeatureManufacturer.Fields.Switch_Type.ToString(), "=", Unique.DTO.Table.Switch.SwitchType.EWSD, DbType.Int16))
       sgKeyFeatureManufacturer.AddItemToSearch(New Search.Item(Schema.View.FkmFeatureManufacturer.Fields.FeatureParameterPrefix.ToString(), "=", featureButton, DbType.String))
 
       dTmp.BuildDisplayDataByUserPrivileges("SwitchSync.List.CAIRSFEATUREMANUFACTURER", Me.m_UserPrivs, sgKeyFeatureManufacturer, Nothing, Nothing, dsEWSDKeyFeature)

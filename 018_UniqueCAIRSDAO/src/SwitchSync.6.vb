@@ -54,7 +54,7 @@ Partial Public Class SwitchSync
             '
             searchGroupHuntGroup = New Search.Group(Search.SearchOperator.[AND])
             searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.HuntGroupParent.ToString, "=", HuntGroupParent, DbType.String, "", SimpleSqlFunctionType.None))
-            searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.HuntGroup.ToString, "=", SwitchHuntGroup, DbType.Int32, "", SimpleSqlFunctionType.None))
+            searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.Hunt_Group_Name.ToString, "=", SwitchHuntGroup, DbType.Int32, "", SimpleSqlFunctionType.None))
             searchGroupHuntGroup.AddItemToSearch(New Search.Item(Schema.View.SwitchSyncHuntGroupList.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
             ' The existing DataSet is passed in and the return value is not used. The matching
             ' hunt group info is therefore expected to land in dbHuntGroupDS next to the sync
@@ -194,7 +194,7 @@ Partial Public Class SwitchSync
             If dtSiteJoin.Rows.Count = 1 Then
                 Dim schSiteJoin As New Schema.NumberPlanSiteAssociation
                 Dim drSiteJoin As DataRow = dtSiteJoin.Rows(0)
-                Dim npSiteAssociationGUID As Guid = CType(drSiteJoin(schSiteJoin.Fn(Schema.NumberPlanSiteAssociation.Fields.SiteAssociation_Site, False)), Guid)
+                Dim npSiteAssociationGUID As Guid = CType(drSiteJoin(schSiteJoin.Fn(Schema.NumberPlanSiteAssociation.Fields.SiteGUID, False)), Guid)
                 p_modelState.HashTable("Site_GUID") = npSiteAssociationGUID
             End If
 

@@ -54,7 +54,7 @@ Partial Public Class SwitchSync
             Dim switchType As Byte
             If dtSwitch.Rows.Count > 0 Then
                 Dim drSwitch As DataRow = dtSwitch.Rows(0)
-                switchType = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.switchTypeGUID)))
+                switchType = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.Switch_Type)))
             End If
             drSwitchSyncLog_EWSD = dtSwitchSyncLog_EWSD.NewRow()
             drSwitchSyncLog_EWSD(schemaSwitchSyncLog_EWSD.Fn(Schema.SwitchSyncLog_EWSD.Fields.GUID)) = Guid.NewGuid()
@@ -112,7 +112,7 @@ Partial Public Class SwitchSync
         ' Rows(0) throws when the switch GUID matches no switch, so the switch must exist.
         Dim drSwitch As DataRow = dtSwitch.Rows(0)
         Dim schemaSwitch As Schema.Switch = New Schema.Switch
-        Dim switchType As Byte = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.switchTypeGUID)))
+        Dim switchType As Byte = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.Switch_Type)))
         ' Assigning by index overwrites an existing SwitchType. Do_ListImportLog uses Add, which
         ' throws if the key is already there.
         p_modelState.HashTable("SwitchType") = switchType
@@ -134,7 +134,7 @@ Partial Public Class SwitchSync
         'retrieve dataset
         Dim dsSwitchSyncLog As DataSet = displayHelper.BuildDisplayDataByUserPrivileges("SwitchSync.List.SWITCHSYNCLOGFULL", m_UserPrivs, listControlGroup, sOrderBySwitchSyncLog, , , p_modelState)
 
-        Display.Properties.ColumnDataFormat(dsSwitchSyncLog.Tables(0).Columns(Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateYMDHMS
+        Display.Properties.ColumnDataFormat(dsSwitchSyncLog.Tables(0).Columns(Schema.SwitchSyncLog_EWSD.Fields.Date_Time.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateAndTime
         p_modelState.HashTable("DataSet") = dsSwitchSyncLog
     End Sub
     Friend Sub Do_DeleteSwitchSyncLog_EWSD(ByVal modState As Utilities.ModelState, ByVal userPrivileges As Common.Privileges)
@@ -210,7 +210,7 @@ Partial Public Class SwitchSync
 
         Dim drSwitch As DataRow = dtSwitch.Rows(0)
         Dim schemaSwitch As Schema.Switch = New Schema.Switch
-        Dim switchType As Byte = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.switchTypeGUID)))
+        Dim switchType As Byte = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.Switch_Type)))
         ' Add throws if SwitchType is already in the model state.
         p_modelState.HashTable.Add("SwitchType", switchType)
 
@@ -325,7 +325,7 @@ Partial Public Class SwitchSync
         ' Rows(0) throws when the switch does not exist.
         Dim drSwitch As DataRow = dtSwitch.Rows(0)
         Dim schemaSwitch As Schema.Switch = New Schema.Switch
-        Dim switchType As Byte = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.switchTypeGUID)))
+        Dim switchType As Byte = CByte(drSwitch(schemaSwitch.Fn(Schema.Switch.Fields.Switch_Type)))
         p_modelState.HashTable.Add("SwitchType", switchType)
 
         Dim dhSwitchSync As New DisplayBuilderHelper
@@ -336,7 +336,7 @@ Partial Public Class SwitchSync
         Dim dsSwitchSync As DataSet = dhSwitchSync.BuildDisplayDataByUserPrivileges("SwitchSync.SELECTSCHEDULE", m_UserPrivs, groupSwitchSync, orderByStatement, , , p_modelState)
         ds = dsSwitchSync
         'format nextRunTime column
-        Display.Properties.ColumnDataFormat(dsSwitchSync.Tables(0).Columns(Schema.SwitchSyncSchedule.Fields.NextDateTime.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateYMDHMS
+        Display.Properties.ColumnDataFormat(dsSwitchSync.Tables(0).Columns(Schema.SwitchSyncSchedule.Fields.NextDateTime.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateAndTime
 
         Dim existingSchedule As Boolean = True
         ' Clear removes every input key and the SwitchType just added. Callers get only

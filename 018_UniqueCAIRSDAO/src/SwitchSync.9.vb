@@ -117,7 +117,7 @@ Partial Public Class SwitchSync
             .AddRawSQLText("SELECT " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID) & " FROM SetTypeBySwitchType")
             ' The inner join exists so the filter below can test CategoryType, which lives on
             ' SetType, while the result still lists SetTypeBySwitchType.SetType values.
-            .AddRawSQLText(" INNER JOIN " & setType.TableName & " ON " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID) & " = " & setType.Fn(CAIRS.Common.Schema.SetTypeGUID.Fields.GUID))
+            .AddRawSQLText(" INNER JOIN " & setType.TableName & " ON " & setTypeBySwitchType.Fn(CAIRS.Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID) & " = " & setType.Fn(CAIRS.Common.Schema.SetType.Fields.GUID))
             ' The raw text is concatenated directly, so the spaces around WHERE and AND keep
             ' the generated SQL from running words together.
             .AddRawSQLText(" WHERE ")

@@ -149,7 +149,7 @@ Partial Public Class SwitchSync
             ' First pass: keep directory lines whose DirectoryNumberGUID is in the list and whose
             ' LineDefinitionGUID is null. The second pass then keeps every row of the plans those
             ' lines belong to.
-            Dim DirectoryLineFilterByNumberList As DataTable = Me.FilterDTbyList_CAIRS(currentResults, listGUID, CType(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryNumberGUID, Unique.CAIRS.Common.Schema.DirectoryLine.Fields).ToString)
+            Dim DirectoryLineFilterByNumberList As DataTable = Me.FilterDTbyList_CAIRS(currentResults, listGUID, CType(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, Unique.CAIRS.Common.Schema.DirectoryLine.Fields).ToString)
 
             Dim NumberPlanGUID As New List(Of Guid)
             Dim objSetMainToDirectoryLine As New Unique.CAIRS.Common.Schema.View.SetMainToDirectoryLine
@@ -176,7 +176,7 @@ Partial Public Class SwitchSync
                     ' The LineDefinitionGUID null check applies only when filtering by
                     ' DirectoryNumberGUID. Filtering by NumberPlanMainGUID keeps every matching
                     ' row.
-                    If fieldName = CType(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryNumberGUID, Unique.CAIRS.Common.Schema.DirectoryLine.Fields).ToString Then
+                    If fieldName = CType(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, Unique.CAIRS.Common.Schema.DirectoryLine.Fields).ToString Then
                         If row.Item(CType(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.LineDefinitionGUID, Unique.CAIRS.Common.Schema.DirectoryLine.Fields).ToString) Is DBNull.Value = True Then
                             filterNotFoundDt.Rows.Add(row.ItemArray)
                         End If
@@ -385,7 +385,7 @@ Partial Public Class SwitchSync
         End Function
 
         Protected Overrides Function GetFilterFields() As FilterFields
-            Return FilterFields.NewFilter({Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID.ToString, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineSequence.ToString})
+            Return FilterFields.NewFilter({Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID.ToString, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.Position.ToString})
         End Function
 
 #End Region
@@ -399,7 +399,7 @@ Partial Public Class SwitchSync
             HuntGroups = obj.HuntGroupsBySwitch(SyncArgs.SwitchGuid, SyncArgs.UserPrivileges)
 
             'Lookup the column used to specify the hunt group member's position in the hunt group
-            Dim drHuntGroupPosition As DataRow = Associations.Select(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " = '" & CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineSequence, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString & "'")(0)
+            Dim drHuntGroupPosition As DataRow = Associations.Select(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " = '" & CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.Position, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString & "'")(0)
             If drHuntGroupPosition(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString) IsNot DBNull.Value Then
                 PositionColumn = drHuntGroupPosition(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString
             End If
@@ -527,9 +527,9 @@ Partial Public Class SwitchSync
             ' up by DisplayDirectoryNumber. Anything else is compared as text against
             ' DirectoryNumberGUID.
             If System.Text.RegularExpressions.Regex.IsMatch(number, "\w{4}\s\s?\d{2}\s\d\s\d{2}\s\d{2}") Then
-                cmdBuilder.AddSQLExpression(objDirectoryNumberBySwitch.Fn(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitch.Fields.DisplayDirectoryNumber, False), "=", number, DbType.String)
+                cmdBuilder.AddSQLExpression(objDirectoryNumberBySwitch.Fn(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitch.Fields.Directory_Number, False), "=", number, DbType.String)
             Else
-                cmdBuilder.AddSQLExpression(objDirectoryNumberBySwitch.Fn(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitch.Fields.DirectoryNumberGUID, False), "=", number, DbType.String)
+                cmdBuilder.AddSQLExpression(objDirectoryNumberBySwitch.Fn(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitch.Fields.Directory_Number, False), "=", number, DbType.String)
             End If
             cmdBuilder.AddRawSQLText(" AND ")
             cmdBuilder.AddSQLExpression(objDirectoryNumberBySwitch.Fn(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitch.Fields.SwitchGUID, False), "=", switchGuid, DbType.Guid)

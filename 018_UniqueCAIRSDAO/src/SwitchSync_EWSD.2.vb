@@ -81,7 +81,7 @@ Partial Public Class SwitchSync
                     ' group's first row. tmpHgid starts as Guid.Empty, so the first row always
                     ' reads it.
                     If tmpHgid <> hgGuid Then
-                        hgid = drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.HGName))
+                        hgid = drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.Hunt_Group_Name))
                     End If
                     LNO = drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.LNO))
                     LCMD = drCairs.Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.LCMD))
@@ -183,7 +183,7 @@ Partial Public Class SwitchSync
 
                         ' The CAIRS HGName is matched against the dump's hunt group id
                         ' together with the position. Only the first match is used.
-                        find = "[" & View.SwitchSyncHuntGroupList.Fields.HGName.ToString & "]= '" & hgid_SD.ToString & "'"
+                        find = "[" & View.SwitchSyncHuntGroupList.Fields.Hunt_Group_Name.ToString & "]= '" & hgid_SD.ToString & "'"
                         find = find & " and [" & View.SwitchSyncHuntGroupList.Fields.LNO.ToString & "]= '" & LNO_SD.ToString & "'"
                         drFound = dtCairs.Select(find)
                         If drFound.Length > 0 Then
@@ -371,7 +371,7 @@ Partial Public Class SwitchSync
             End If
         Else
             Dim dr As DataRow = dtNumberPlanListing_SwitchGUID_DirNum.Rows(0)
-            NumberPlanListingguid = dr.Item(objNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.NumberPlanListingcol, False))
+            NumberPlanListingguid = dr.Item(objNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False))
         End If
 
         Dim dtDirectoryLine_NumberPlanListing As DataTable

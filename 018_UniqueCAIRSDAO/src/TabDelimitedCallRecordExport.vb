@@ -273,14 +273,14 @@ Friend Class TabDelimitedCallRecordExport
 
 			sqlBuilder.AddFromClause()
 			sqlBuilder.AddInnerJoin(Me.SchBilledHistory.TableName(),
-									Me.SchBilledHistory.Fn(Common.Schema.BilledHistory.Fields.AccountPK),
+									Me.SchBilledHistory.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID),
 									Me.SchAccount.TableName(),
 									Me.SchAccount.Fn(Common.Schema.BillingAccount.Fields.GUID))
 
 			sqlBuilder.AddWhereClause()
 			' The parameter is created once and its index is kept. LoadMissionFundedForBill
 			' sets its value before each run.
-			Me.posBilledHistoryGuid = sqlBuilder.AddSQLExpression(Me.SchBilledHistory.Fn(Common.Schema.BilledHistory.Fields.CallRecordPK, True),
+			Me.posBilledHistoryGuid = sqlBuilder.AddSQLExpression(Me.SchBilledHistory.Fn(Common.Schema.BilledHistory.Fields.GUID, True),
 																  "=",
 																  Guid.Empty,
 																  Data.DbType.Guid).Value

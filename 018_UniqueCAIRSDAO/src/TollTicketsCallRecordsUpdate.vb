@@ -226,7 +226,7 @@ Public Class TollTicketsCallRecordsUpdate
                                     " Open: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTCOpeningTime, False)).ToString & _
                                     " Close: " & closeDateTime.ToString, "ProcessRegularTollTicket", "Toll Tickets")
                     drDetail(DetailRecord.If_Conference_Is_Detail.ToString) = IfConferenceIsDetail.NotConference
-                    drDetail(DetailRecord.Record_To_Update_Guid.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.PKID, False))
+                    drDetail(DetailRecord.Record_To_Update_Guid.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.GUID, False))
 
                     drDetail(DetailRecord.Toll_Ticket_Type.ToString) = TollTicketType.Regular
                     drDetail(DetailRecord.TollTicketMainGUID.ToString) = MainGUID
@@ -249,7 +249,7 @@ Public Class TollTicketsCallRecordsUpdate
             ' The main ticket's ReceivedDate serves as the close time. ToUniversalTime treats a
             ' value whose Kind is not Utc as local time. Rows(0) throws when no main ticket row
             ' has this key.
-            Return CDate(drTTMain(objTTMain.Fn(Schema.TollTicketMain.Fields.ReceivedDate, False))).ToUniversalTime
+            Return CDate(drTTMain(objTTMain.Fn(Schema.TollTicketMain.Fields.Opening_Date_Time, False))).ToUniversalTime
         End With
     End Function
 
@@ -263,7 +263,7 @@ Public Class TollTicketsCallRecordsUpdate
     Private Sub ProcessConferenceTollTicket()
         Dim dtConfParts As DataTable
         Dim objConfDetail As New Schema.ConferenceCallTicketDetail
-        Dim Item As New Search.Item(objConfDetail.Fn(Schema.ConferenceCallTicketDetail.Fields.CallRecordGUID, False), " IS ", DBNull.Value, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+        Dim Item As New Search.Item(objConfDetail.Fn(Schema.ConferenceCallTicketDetail.Fields.CallRecordGUIDForRequestor, False), " IS ", DBNull.Value, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
         Dim dtCallTicketPart As DataTable = DoSelectWithoutDisplay(objConfDetail.TableName, Item, True, Nothing, 0, "*", Nothing, False)
         ' The completed-ticket filter reads the main GUID under the TollTicketDetail column name,
         ' so the conference detail table must have a column with that same name.
@@ -321,7 +321,7 @@ Public Class TollTicketsCallRecordsUpdate
                         Dim oTTMain As DataTable = DoSelectWithoutDisplay(objMain.TableName, item, True, Nothing, 0, "*", Nothing, False)
                         ' Rows(0) throws when no main ticket row has this key.
                         Dim tollTicketstatus As DTO.Table.TollTicketMain.Status = oTTMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Ticket_Status, False))
-                        Dim TTstartDate As DateTime = oTTMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.ReceivedDate, False))
+                        Dim TTstartDate As DateTime = oTTMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Opening_Date_Time, False))
 
                         'Notes to ponder:
                         ' If the participant calls back, start a new call record as a call back. With no call back, we do not
@@ -337,7 +337,7 @@ Public Class TollTicketsCallRecordsUpdate
                         'conference call start time (the participant's start time) 
                         'Get a tco guid for each participant; each participant is assigned a tco number.
                         'Replace billing entity in detail record with tco and other stuff.
-                        If tollTicketstatus = DTO.Table.TollTicketMain.Status.Completed Then
+                        If tollTicketstatus = DTO.Table.TollTicketMain.Status.Complete Then
                             item = New Search.Item(objTCO.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID, False), "=", MainGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                             Dim dtITCO As DataTable = DoSelectWithoutDisplay(objTCO.TableName, item, True, Nothing, 0, "*", Nothing, False)
                             ' Unlike the regular path, a missing control number row throws here
@@ -649,7 +649,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim objBAC As New Schema.ControlNumberBillingAssoc
         Dim confCallGUID As Guid = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False)))
         Dim phoneNumber As String = IsItDBNull.GetString(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.OperatorStationNumber, False)), False)
-        Dim detailUTCConnect As Date = IsItDBNull.GetDate(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.UTCConnectTime, False)))
+        Dim detailUTCConnect As Date = IsItDBNull.GetDate(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.UTC_Connection_To_Requestor_Made_TimeStamp, False)))
         Dim strConnectTimeCnfPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, False)
         Dim strCalledNumberCnfPart As String = objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.CalledNumber, False)
         Dim strConfDetailGUIDPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.PKID, False)
@@ -854,7 +854,7 @@ Public Class TollTicketsCallRecordsUpdate
                 With objConfDetail
                     Dim item = New Search.Item(.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False), "=", ConfPartCallTT_PKID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                     Dim dtUpdate As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
-                    dtUpdate.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.CallRecordGUID, False)) = CallRecordGUID
+                    dtUpdate.Rows(0)(.Fn(Schema.ConferenceCallTicketDetail.Fields.CallRecordGUIDForRequestor, False)) = CallRecordGUID
                     DoUpdateWithoutDisplay(dtUpdate, Nothing)
                 End With
             End If
@@ -911,7 +911,7 @@ Public Class TollTicketsCallRecordsUpdate
 
         Dim objTTDetail As New Schema.TollTicketDetail
         Dim TTDetailGUID As Guid = GuidHelper.ObjectToGuid(drToUpdate(DetailRecord.Record_To_Update_Guid.ToString))
-        Dim item As New Search.Item(objTTDetail.Fn(Schema.TollTicketDetail.Fields.PKID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+        Dim item As New Search.Item(objTTDetail.Fn(Schema.TollTicketDetail.Fields.GUID, False), "=", TTDetailGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
         Dim dtTTDetail As DataTable = DoSelectWithoutDisplay(objTTDetail.TableName, item, True, Nothing, 0, "*", Nothing, False)
         ' A detail row that no longer exists is skipped without error.
         If dtTTDetail.Rows.Count > 0 Then
@@ -957,7 +957,7 @@ Public Class TollTicketsCallRecordsUpdate
             ' into the clone keeps the caller's column layout.
             If dtCallTicketMain.Rows.Count > 0 Then
                 tollTicketstatus = dtCallTicketMain.Rows(0)(objMain.Fn(Schema.TollTicketMain.Fields.Ticket_Status, False))
-                If tollTicketstatus = DTO.Table.TollTicketMain.Status.Completed Then
+                If tollTicketstatus = DTO.Table.TollTicketMain.Status.Complete Then
                     dtReturn.Rows.Add(drDetail.ItemArray)
                 End If
             End If

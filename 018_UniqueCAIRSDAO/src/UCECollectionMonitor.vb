@@ -48,7 +48,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 		Dim ms As New Utilities.ModelState("UCEState.LIST")
 		state.ProcessRequest(ms, userPrivs)
 
-		Dim ds = DirectCast(ms.HashTable(Utilities.ObjectModel.ModelStateReference.DATASET_RESULTS), DataSet)
+		Dim ds = DirectCast(ms.HashTable("DataSet"), DataSet)
 		Dim stateTable As DataTable = ds.Tables(stateSchema.TableName)
 		Dim curDate As DateTime = DateTime.Now()
 		' Only hour and minute are kept, e.g. 14:05:37 becomes 14:05, so seconds never affect
@@ -64,7 +64,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 			ms2.HashTable.Add(m_actionClass.DisplayList.ParentGUIDFieldName, stateGuid)
 			ProcessRequest(ms2, userPrivs)
 
-			Dim ds2 As DataSet = DirectCast(ms2.HashTable(Utilities.ObjectModel.ModelStateReference.DATASET_RESULTS), DataSet)
+			Dim ds2 As DataSet = DirectCast(ms2.HashTable("DataSet"), DataSet)
 			Dim collectionMonitorTable As DataTable = ds2.Tables(schema.TableName)
 
 			If collectionMonitorTable.Rows.Count > 0 Then
@@ -85,11 +85,11 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 						' 13:50 and now at 14:06 the result is 16, which exceeds an interval
 						' of 15; at 14:05 the result of 15 does not.
 						If DateDiff(DateInterval.Minute, lastPing, curDate) > interval Then
-							Dim stateVal As Common.Schema.UCEState.UCEStatus = CType(stateDR(stateSchema.Fn(Common.Schema.UCEState.Fields.State)), Common.Schema.UCEState.UCEStatus)
+							Dim stateVal As Unique.DTO.Table.UCEState.UCEStatus = CType(stateDR(stateSchema.Fn(Common.Schema.UCEState.Fields.Current_Status)), Unique.DTO.Table.UCEState.UCEStatus)
 							' Only Active becomes ActivewithError, and other states stay as
 							' they are. The event is still sent, once per matching rule on
 							' every check.
-							If stateVal = Common.Schema.UCEState.UCEStatus.Active Then stateDR(stateSchema.Fn(Common.Schema.UCEState.Fields.State)) = Common.Schema.UCEState.UCEStatus.ActivewithError
+							If stateVal = Unique.DTO.Table.UCEState.UCEStatus.OK Then stateDR(stateSchema.Fn(Common.Schema.UCEState.Fields.Current_Status)) = Unique.DTO.Table.UCEState.UCEStatus.Running_With_Error
 							'send event
 							Dim ms3 As New Utilities.ModelState("UCEEvent.UPDATE")
 							Dim ds3 As New DataSet
@@ -101,7 +101,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message)) = "Call has not been collected within time constraints"
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message_Date_Time)) = System.DateTime.Now()
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.Message_Type)) =
-								  Unique.CAIRS.Common.Schema.UCEEvent.EventType.Error
+								  Unique.CAIRS.Common.Schema.UCEEvent.EventType.Error_Encountered
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.UCEStateGUID)) =
 								  stateGuid
 								.Item(eventSchema.Fn(Common.Schema.UCEEvent.Fields.NotificationSent)) = False
@@ -109,7 +109,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 								  String.Empty
 							End With
 							ds3.Tables(eventSchema.TableName).Rows.Add(newRow)
-							ms3.HashTable.Add(Utilities.ObjectModel.ModelStateReference.DATASET_RESULTS, ds3)
+							ms3.HashTable.Add("DataSet", ds3)
 							Dim eventDao As New UCEEvent
 							eventDao.ProcessRequest(ms3, userPrivs)
 

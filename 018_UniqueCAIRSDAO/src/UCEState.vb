@@ -59,7 +59,7 @@ Public Class UCEState
       t_Group = New Search.Group(SearchOperator.[AND])
     End If
 
-    t_Group.AddItemToSearch(New Item(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), "<>", CAIRS.Common.Schema.UCEState.UCEStatus.OK, DbType.Byte, "", SimpleSqlFunctionType.None))
+    t_Group.AddItemToSearch(New Item(t_stateSchema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False), "<>", Unique.DTO.Table.UCEState.UCEStatus.OK, DbType.Byte, "", SimpleSqlFunctionType.None))
 
     Dim t_ModelState As New ModelState("UCEState.LIST")
     t_ModelState.HashTable("SearchController_SearchGroup") = t_Group
@@ -120,14 +120,14 @@ Public Class UCEState
     Dim t_currentTime As Date = Date.Now
     Dim t_schema As CAIRS.Common.Schema.UCEState = CType(m_settings.SourceSchema, CAIRS.Common.Schema.UCEState)
     For Each t_row As DataRow In t_dataSet.Tables(t_schema.TableName).Rows
-      Dim t_lastChanged As Date = CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.lastChanged, False)), Date)
+      Dim t_lastChanged As Date = CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Last_Updated, False)), Date)
       ' DateDiff counts minute boundaries: lastChanged 10:00:59 and now 10:16:00 gives 16, so a
       ' unit silent just over 15 minutes is flagged.
       If DateDiff(DateInterval.Minute, t_lastChanged, t_currentTime) > 15L Then
         ' A unit already in Error is skipped, so each outage logs only one failure event.
-        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), Byte) <> CAIRS.Common.Schema.UCEState.UCEStatus.Error Then
+        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), Byte) <> Unique.DTO.Table.UCEState.UCEStatus.Not_Responding Then
           ' Changes only the DataSet row; the database is written by the update at the end.
-          t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.Error
+          t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = Unique.DTO.Table.UCEState.UCEStatus.Not_Responding
 
           Dim updateEvent As New ModelState("UCEEvent.UPDATE")
           Dim t_DataSet1 As New DataSet
@@ -154,7 +154,7 @@ Public Class UCEState
           t_eventDao.ProcessRequest(updateEvent, userPrivs)
         End If
       Else
-        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), Byte) = CAIRS.Common.Schema.UCEState.UCEStatus.Error Then
+        If CType(t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)), Byte) = Unique.DTO.Table.UCEState.UCEStatus.Not_Responding Then
           Dim t_eventSchema As New CAIRS.Common.Schema.UCEEvent
           Dim t_eventDao As New CAIRS.DAO.UCEEvent
           Dim t_EventsListState As New ModelState("UCEEvent.LIST")
@@ -173,9 +173,9 @@ Public Class UCEState
           ' The search has no date limit, so any stored Software or Usage event for the unit
           ' yields Warning.
           If t_dataSet1.Tables(t_eventSchema.TableName).Rows.Count > 0 Then
-            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.Warning 'there is a parent warning
+            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = Unique.DTO.Table.UCEState.UCEStatus.Running_With_Error 'there is a parent warning
           Else
-            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = CAIRS.Common.Schema.UCEState.UCEStatus.OK
+            t_row(t_schema.Fn(CAIRS.Common.Schema.UCEState.Fields.Current_Status, False)) = Unique.DTO.Table.UCEState.UCEStatus.OK
           End If
 
           Dim updateEvent As New ModelState("UCEEvent.UPDATE")

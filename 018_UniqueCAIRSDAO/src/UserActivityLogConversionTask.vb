@@ -50,7 +50,7 @@ Public Class UserActivityLogConversionTask
         Dim schUserActivityLogConversionTask As New CAIRS.Common.Schema.UserActivityLogConversionTask()
         ' Only tasks with status Pending are picked up, so completed tasks are never run
         ' again.
-        Dim dtTask As DataTable = Me.DoSelectWithoutDisplay(schUserActivityLogConversionTask.TableName, New Utilities.Search.Item(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Status), "=", CAIRS.Common.Schema.UserActivityLogConversionTask.Status.Pending, DbType.Byte))
+        Dim dtTask As DataTable = Me.DoSelectWithoutDisplay(schUserActivityLogConversionTask.TableName, New Utilities.Search.Item(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Status), "=", CAIRS.Common.Schema.UserActivityLogConversionTask.Status.Available, DbType.Byte))
 
         Dim colUserActivityLogConversionGUID As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.GUID)).Ordinal
         Dim colStart_Date As Integer = dtTask.Columns(schUserActivityLogConversionTask.Fn(CAIRS.Common.Schema.UserActivityLogConversionTask.Fields.Activity_Start_Date)).Ordinal
@@ -114,8 +114,8 @@ Public Class UserActivityLogConversionTask
 
         Dim rowsFailed_During_Conversion As Integer ' No of records we failed to convert due to any exception
 
-        Dim colUser_And_Contact_Activity_Log_ModelState As Integer = dtUserActivityLog_ModelState.Columns(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_and_Contact_Activity_Log_ModelState)).Ordinal
-        Dim colUser_And_Contact_Activity_Log_ID As Integer = dtUserActivityLog_ModelState.Columns(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_Activity_Log_ID)).Ordinal
+        Dim colUser_And_Contact_Activity_Log_ModelState As Integer = dtUserActivityLog_ModelState.Columns(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.ModelState)).Ordinal
+        Dim colUser_And_Contact_Activity_Log_ID As Integer = dtUserActivityLog_ModelState.Columns(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.LogGUID)).Ordinal
 
 
         Dim serializer As Serialize = New Serialize()
@@ -179,7 +179,7 @@ Public Class UserActivityLogConversionTask
                 ' The message includes the stack trace. It is cut to the column's maximum
                 ' length when saved.
                 statusMessage = "Task aborted with error: " & ex.Message & vbCrLf & ex.StackTrace
-                lastStatus = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.Aborted
+                lastStatus = CAIRS.Common.Schema.UserActivityLogConversionTaskDetail.LastStatus.Abandoned
                 ' Rethrown after the status is set, so the Finally block still saves the
                 ' detail row before the exception leaves this method.
                 Throw ex
@@ -211,8 +211,8 @@ Public Class UserActivityLogConversionTask
         Dim oQryObj As QueryConstructor = GetUserActivityLogModelStateRecordsQueryObjectWithoutFields(schUserActivityLog, schUserActivityLogModelState, p_StartDate, p_EndDate)
 
         With oQryObj
-            .SelectFieldList.Add(New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_Activity_Log_ID), schUserActivityLogModelState.TableName))
-            .SelectFieldList.Add(New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_and_Contact_Activity_Log_ModelState)))
+            .SelectFieldList.Add(New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.LogGUID), schUserActivityLogModelState.TableName))
+            .SelectFieldList.Add(New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.ModelState)))
             .SelectFieldList.Add(New QueryConstructor.FieldWrapper(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.Activity_Date)))
             .Top = New QueryConstructor.TopWrapper(p_RecordsPerIteration, False)
             .OrderBySortItemList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.Activity_Date), CoreBase.Root.DAOCore.DAODataCommand.SortItem.SortDirection.Ascending))
@@ -229,9 +229,9 @@ Public Class UserActivityLogConversionTask
         Dim qryObj As New QueryConstructor()
 
         With qryObj
-            Dim fldUserActivityLogModelState_LogID As New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_Activity_Log_ID), schUserActivityLogModelState.TableName)
+            Dim fldUserActivityLogModelState_LogID As New QueryConstructor.FieldWrapper(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.LogGUID), schUserActivityLogModelState.TableName)
             .FirstTable = New QueryConstructor.TableWrapper(schUserActivityLogModelState.TableName)
-            .JoinList.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.INNER_JOIN, New QueryConstructor.TableWrapper(schUserActivityLog.TableName), fldUserActivityLogModelState_LogID, New QueryConstructor.FieldWrapper(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.User_and_Contact_Activity_Log_ID), schUserActivityLog.TableName)))
+            .JoinList.Add(New QueryConstructor.JoinWrapper(QueryConstructor.JoinWrapper.JoinTypeEnum.INNER_JOIN, New QueryConstructor.TableWrapper(schUserActivityLog.TableName), fldUserActivityLogModelState_LogID, New QueryConstructor.FieldWrapper(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.GUID), schUserActivityLog.TableName)))
 
             Dim searchGrp As New Utilities.Search.Group()
             searchGrp.Items.Add(New Utilities.Search.Item(schUserActivityLog.Fn(CAIRS.Common.Schema.UserActivityLog.Fields.Activity_Date), ">=", p_StartDate, DbType.Date))
@@ -259,7 +259,7 @@ Public Class UserActivityLogConversionTask
     ''' with no ID runs only what is already queued.
     ''' </summary>
     Private Sub DoDeleteUserActivityLogModelStateRecord(ByRef p_srchGrp As Utilities.Search.Group, ByVal schUserActivityLogModelState As CAIRS.Common.Schema.UserActivityLogModelState, Optional ByVal p_logGUID As Object = Nothing, Optional ByVal isForceExecute As Boolean = False)
-        If p_logGUID IsNot Nothing Then p_srchGrp.AddItemToSearch(New Utilities.Search.Item(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.User_Activity_Log_ID), "=", p_logGUID, DbType.Guid))
+        If p_logGUID IsNot Nothing Then p_srchGrp.AddItemToSearch(New Utilities.Search.Item(schUserActivityLogModelState.Fn(CAIRS.Common.Schema.UserActivityLogModelState.Fields.LogGUID), "=", p_logGUID, DbType.Guid))
 
         ' Run the deletion only when the search items reach 1000 or when forced
         If (p_srchGrp.Items.Count >= MAX_DELETE_RECORDS_PER_QUERY) OrElse (isForceExecute = True) Then

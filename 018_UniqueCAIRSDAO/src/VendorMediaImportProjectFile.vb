@@ -127,9 +127,9 @@ Public Class VendorMediaImportProjectFile
     Private fldTmpFiltGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Row_FilterGUID)
     Private fldAltColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FiltersTemplateColumnGUIDIndex)
     Private fldAltRelateCol As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.AltMap_CAIRS_Related_Column_Name)
-    Private fldAltBillCost As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnBillableCostTypeGUID)
-    Private fldAltBillable As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnBillableItemGUID)
-    Private fldAltMask As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FilterTemplateColumnMask)
+    Private fldAltBillCost As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.BillableCostTypeGUID)
+    Private fldAltBillable As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.BillableItemGUID)
+    Private fldAltMask As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Mask)
 
     ' Nested CallRecord class for accessing fields and tablename 
     Private schCallRecord As New Schema.CallRecord
@@ -177,7 +177,7 @@ Public Class VendorMediaImportProjectFile
     Private schMediaTemplate As New Schema.VendorMediaImportTemplate
     Private fldTempGUID As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.GUID)
     Private fldTempMediaType As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.Media_Type)
-    Private fldTempDelimGUID As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaImportDelimeterGUID)
+    Private fldTempDelimGUID As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.DelimiterGUID)
     Private fldTempColCount As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.File_Column_Count)
     Private fldTempHasHeader As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.File_Has_Header)
     Private fldTempImportType As String = schMediaTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.Import_Type)
@@ -265,7 +265,7 @@ Public Class VendorMediaImportProjectFile
         Dim prjGUID As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("ProjectGUID"))
         With New View.VendorMediaImportProjectFileList
             Dim fldPrjGUID As String = .Fn(View.VendorMediaImportProjectFileList.Fields.ProjectGUID)
-            Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileList.Fields.VendorMediaImportGUID)
+            Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileList.Fields.ProjectGUID)
             Dim Retry_File As Guid
             Using dbHelper As New DAOHelper
                 Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
@@ -486,7 +486,7 @@ Public Class VendorMediaImportProjectFile
 
         With New View.VendorMediaImportProjectFileRawDataList()
             Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
-            Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportGuid)
+            Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.ProjectGUID)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select " & fldRowData)
             builder.AddRawSQLText(" FROM " & .ViewName)
@@ -518,7 +518,7 @@ Public Class VendorMediaImportProjectFile
 
         With New View.VendorMediaImportProjectFileRawDataList()
             Dim fldRowData As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.Row_Data)
-            Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.VendorMediaImportGuid)
+            Dim fldFileGUID As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.ProjectGUID)
             Dim fldFailStatus As String = .Fn(View.VendorMediaImportProjectFileRawDataList.Fields.FailedStatus)
             builder.AddRawSQLText("Select Count(*)")
             builder.AddRawSQLText(" FROM " & .ViewName)
@@ -663,9 +663,9 @@ Public Class VendorMediaImportProjectFile
                     Return p_element.Contains(p_value)
                 Case Utilities.Search.SearchTypes.SearchType.Equal_To
                     Return p_element.Equals(p_value)
-                Case Utilities.Search.SearchTypes.SearchType.IsGreaterThan
+                Case Utilities.Search.SearchTypes.SearchType.Greater_Than
                     Return (CDbl(p_element) > CDbl(p_value))
-                Case Utilities.Search.SearchTypes.SearchType.IsLessThan
+                Case Utilities.Search.SearchTypes.SearchType.Less_Than
                     Return CDbl(p_element) < CDbl(p_value)
                 Case Utilities.Search.SearchTypes.SearchType.Is_Empty
                     Return p_element.Equals(String.Empty)
@@ -788,9 +788,9 @@ Public Class VendorMediaImportProjectFile
                 Return p_newValue.Contains(p_sValue)
             Case Utilities.Search.SearchTypes.SearchType.Equal_To
                 Return (p_newValue = p_sValue)
-            Case Utilities.Search.SearchTypes.SearchType.IsGreaterThan
+            Case Utilities.Search.SearchTypes.SearchType.Greater_Than
                 Return p_newValue > p_sValue
-            Case Utilities.Search.SearchTypes.SearchType.IsLessThan
+            Case Utilities.Search.SearchTypes.SearchType.Less_Than
                 Return p_newValue < p_sValue
             Case Utilities.Search.SearchTypes.SearchType.Is_Empty
                 Return p_newValue.Equals(String.Empty)
@@ -1709,7 +1709,7 @@ Public Class VendorMediaImportProjectFile
             For Each baDto In bilaList
                 If baDto.DeleteDate.HasValue Then Continue For
                 Select Case baDto.ItemType.Value
-                    Case DTO.Table.BilledAssignment.ItemType.DirectoryNumber,
+                    Case DTO.Table.BilledAssignment.ItemType.Number,
                          DTO.Table.BilledAssignment.ItemType.BillingID
                         Return baDto.GUID
                 End Select
@@ -1804,7 +1804,7 @@ Public Class VendorMediaImportProjectFile
         Dim fldItemGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
         Dim fldIDate As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.InventoryDate)
         Dim fldOneTimeCost As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.Adjusted_One_Time_Cost)
-        Dim fldNbrOfUnits As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.NumberOfUnits)
+        Dim fldNbrOfUnits As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.Quantity)
         Dim fldImpPrjGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGUID)
         Dim fldImpPrjGrpGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjGroupGUID)
         Dim fldImpPrjFileGUID As String = assignItemTable.Fn(Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjFileGUID)

@@ -189,7 +189,7 @@ Public Class WorkFlowMain
         ' too.
         If p_modelState.HashTable.Contains("GUID") Then
             WorkCenter = CType(p_modelState.HashTable("GUID"), Guid)
-            MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.WorkCenterGUID), _
+            MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.WorkFlowComponentAssociation.Fields.WorkFlowWorkCenterAssocGUID), _
             "=", WorkCenter, DbType.Guid))
         End If
 

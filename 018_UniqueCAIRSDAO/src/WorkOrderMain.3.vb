@@ -28,21 +28,21 @@ Partial Public Class WorkOrderMain
 		' Only component types that have a billed assignment association table are looked up.
 		' The ESTA, relocate, reactivate and NoneSelected types always return Guid.Empty.
 		Select Case componentType
-			Case componentType.BoardingAssoc
+			Case componentType.Account
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentBACAssoc)
 			Case componentType.ESTACareSquadOrderAssoc
 				Return Guid.Empty
-			Case componentType.ESTAWorkOrderAssoc
+			Case componentType.Cell_Phone
 				Return Guid.Empty
-			Case componentType.ExpeditionAssoc
+			Case componentType.Circuit
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentCircuitAssoc)
-			Case componentType.GeneralTaskAssoc
+			Case componentType.General
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentGeneralTaskAssoc)
-			Case componentType.NoneSelected
+			Case componentType.Set_Device
 				Return Guid.Empty
-			Case componentType.PicketAssoc
+			Case componentType.Subscriber
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentSubscriberAssoc)
-			Case componentType.WirelessTaskAssoc
+			Case componentType.Land_Radio
 				Return FixBilledAssignment__GetBilledAssignmentGUID_ByType(recordGUID, New BilledAssignmentLandRadioAssoc)
 			Case componentType.SetRelocateAssoc
 				Return Guid.Empty
@@ -204,7 +204,7 @@ Partial Public Class WorkOrderMain
 		' gets called when a record must be updated outside of the workOrder template to make use of the workFlow
 		Dim tempModelState As New Utilities.ModelState("WorkOrder.SELECT.GETRELATEDRECORDS")
 		Select Case component.ComponentType
-			Case woDataComponents.componentType.ExpeditionAssoc
+			Case woDataComponents.componentType.Circuit
 				tempModelState.ActionKey = "Circuit.SELECT"
 				tempModelState.HashTable.Add("GUID", component.ComponentGUID)
 				Dim circuitDao As New Circuit
@@ -217,7 +217,7 @@ Partial Public Class WorkOrderMain
 				circuitDao = Nothing
 
 			' NoneSelected is handled by SetMain here.
-			Case woDataComponents.componentType.NoneSelected
+			Case woDataComponents.componentType.Set_Device
 				tempModelState.ActionKey = "SetMain.SELECT"
 				tempModelState.HashTable.Add("GUID", component.ComponentGUID)
 				Dim aDao As New SetMain
@@ -229,7 +229,7 @@ Partial Public Class WorkOrderMain
 				aDao.ProcessRequest(tempModelState, m_UserPrivs)
 				aDao = Nothing
 
-			Case woDataComponents.componentType.ESTAWorkOrderAssoc
+			Case woDataComponents.componentType.Cell_Phone
 				tempModelState.ActionKey = "CellPhone.SELECT"
 				tempModelState.HashTable.Add("GUID", component.ComponentGUID)
 				Dim aDao As New CellPhone

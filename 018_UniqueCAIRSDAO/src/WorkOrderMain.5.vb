@@ -26,7 +26,7 @@ Partial Public Class WorkOrderMain
     Private Function DoMyOrderTroubleList_GetStandardSearch(ByVal schWorkOrderView As WorkOrderListView, ByVal isTrouble As Boolean) As Search.Group
         Dim groLevel1 As New Search.Group(Search.SearchOperator.AND)
         groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.Current_Status), _
-                    "=", Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32))
+                    "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32))
         groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.AssignedRole), _
                         "=", m_UserPrivs.UserGUID, DbType.Guid))
         groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.Trn), _
@@ -120,7 +120,7 @@ Partial Public Class WorkOrderMain
             ' Every row with the reference center's value becomes Active and all other rows
             ' become ReadOnly, so a repeated reference center gives more than one Active row.
             If CInt(drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID))) = workCenter Then
-                cs = Schema.WorkOrderMain.CurrentStatus.Active
+                cs = Schema.WorkOrderMain.CurrentStatus.Open
             Else
                 cs = Schema.WorkOrderMain.CurrentStatus.ReadOnly
             End If
@@ -133,7 +133,7 @@ Partial Public Class WorkOrderMain
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SchedulingOptions)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SchedulingOptions))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status)) = cs
             'Citation 18600 - make sure NecessaryForClosure populated
-            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.NecessaryForClosure)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure))
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.IsRequiredInWorkFlow)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure))
             'Start Citation 9901
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.AutomatedUpdate)) = Not System.Convert.ToBoolean(drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure)))
             'End Citation 9901
@@ -356,12 +356,12 @@ Partial Public Class WorkOrderMain
             ' The work center row is looked up once per source row, and the association values
             ' are copied into each position row.
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Components are read through the WorkFlowFieldOld SortNumber column, so
             ' dsWorkComps rows must expose that column name. Their positions are used
             ' unshifted.
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drComp(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.SortNumber))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drComp(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Position))
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.GUID))
 
             dtWOFieldPos.Rows.Add(drFieldPosition)
@@ -377,13 +377,13 @@ Partial Public Class WorkOrderMain
 
             drFieldPosition = dtWOFieldPos.NewRow
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Field positions are shifted past the rows already in the table. For example,
             ' with 2 rows loaded for this work order and 3 components added, iFieldPos is 5,
             ' so a field with SortNumber 1 gets position 6. If dsWorkComps is empty, iFieldPos
             ' stays 0 even when rows were loaded. A null SortNumber makes CInt throw.
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = CInt(drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.SortNumber))) + iFieldPos
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = CInt(drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Position))) + iFieldPos
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.GUID))
 
             dtWOFieldPos.Rows.Add(drFieldPosition)
@@ -430,10 +430,10 @@ Partial Public Class WorkOrderMain
 
             drFieldPosition = dtWOFieldPos.NewRow
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.SortOrder)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Positions are taken as stored, with no offset for rows already present.
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.SortNumber))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drField(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Position))
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderFieldGUID)) = drWO_Field(schWorkOrderField.Fn(WorkOrderField.Fields.GUID))
 
             dtWOFieldPos.Rows.Add(drFieldPosition)

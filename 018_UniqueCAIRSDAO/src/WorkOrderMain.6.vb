@@ -374,7 +374,7 @@ Partial Public Class WorkOrderMain
         End If
 
         With drOrderMain
-            .Item(4) = drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.Title.ToString())
+            .Item(4) = drPackage(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.Package_Name.ToString())
             .Item(Schema.WorkOrderMain.Fields.GUID.ToString()) = nOrderMainGUID
             .Item(Schema.WorkOrderMain.Fields.Order_Number.ToString()) = orderNumber
             .Item(Schema.WorkOrderMain.Fields.WorkFlowGUID.ToString()) = workFlowGuid
@@ -400,7 +400,7 @@ Partial Public Class WorkOrderMain
                 .Item(Schema.WorkOrderMain.Fields.Contact_Phone.ToString()) = contactPhone
             End If
             .Item(Schema.WorkOrderMain.Fields.Created_By_User_GUID.ToString()) = GuidHelper.GuidToDbObject(dtoProject.CreatedByUserGUID)
-            .Item(Schema.WorkOrderMain.Fields.TitleCode.ToString) = drPackage(Schema.View.WorkPackageList.Fields.Title.ToString())
+            .Item(Schema.WorkOrderMain.Fields.TitleCode.ToString) = drPackage(Schema.View.WorkPackageList.Fields.Package_Name.ToString())
             ' The open date follows the project rather than the current time, while the
             ' record-created date uses the current time.
             .Item(Schema.WorkOrderMain.Fields.Open_Date.ToString()) = dtoProject.ProjectOpenDate

@@ -312,7 +312,7 @@ Partial Public Class WorkOrderMain
         GetWorkFlowGuidFromPackage = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(p_daoHelper,
                                                 "ConfigurationPackage",
                                                 Unique.CAIRS.Common.Schema.ConfigurationPackage.Fields.WorkFlowGUID.ToString,
-                                                CType(drPackage(schPackage.Fn(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.ConfigurationPackageGUID, False)), Guid),
+                                                CType(drPackage(schPackage.Fn(Unique.CAIRS.Common.Schema.View.WorkPackageList.Fields.PackageGUID, False)), Guid),
                                                 "GUID", False))
     End Function
 

@@ -102,7 +102,7 @@ Public Class FrmDirectoryNumberPicker
         state.HashTable.Item("NumberPlanGroupGuid") = npGuidsDictionary(npName)
         state.HashTable.Item("SwitchGUID") = m_SwitchGuid
         state.HashTable("SearchText") = "="
-        state.HashTable("SwitchType") = DTO.Table.Switch.SwitchType.VoIP
+        state.HashTable("SwitchType") = DTO.Table.Switch.SwitchType.SoftSwitch
         WinController.TransferControl(state)
 
         Dim ds As DataSet = CType(state.HashTable("DataSet"), DataSet)

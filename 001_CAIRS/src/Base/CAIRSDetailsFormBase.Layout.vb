@@ -16,6 +16,19 @@ Partial Public Class CAIRSDetailsFormBase
     ''' <summary>The version of the form's pane layout: raised when the panes change, so layouts stored for an older version are not applied.</summary>
     Public Property FormLayoutVersion As Integer
 
+    ''' <summary>
+    ''' The key under which the form's pane layouts are stored when one form has differently laid-out
+    ''' variants (for example "CiscoPhoneEnhanced"); Nothing: one set of layouts for the form.
+    ''' </summary>
+    Public Property FormLayoutConfigKey As String
+
+    ''' <summary>The manager of the form's pane layout while the form is shown (Nothing before that, or without docked panes).</summary>
+    Public ReadOnly Property FormLayoutManager As DockManager.LayoutManager
+        Get
+            Return m_layoutManager
+        End Get
+    End Property
+
     ''' <summary>The window showing this form, when it has a ribbon (an edit or list window); else Nothing.</summary>
     Protected ReadOnly Property ParentToolbar As IUniqueToolbarProvider
         Get
@@ -34,7 +47,7 @@ Partial Public Class CAIRSDetailsFormBase
 
     Private Sub CAIRSDetailsFormBase_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         If FormLayoutUltraDockManager Is Nothing OrElse ParentToolbar Is Nothing Then Exit Sub
-        m_layoutManager = New DockManager.LayoutManager(FormLayoutUltraDockManager, Me, Nothing, FormLayoutVersion)
+        m_layoutManager = New DockManager.LayoutManager(FormLayoutUltraDockManager, Me, FormLayoutConfigKey, FormLayoutVersion)
         ParentToolbar.LoadDockManagerLayout(m_layoutManager)
     End Sub
 

@@ -13,6 +13,7 @@ Imports CAIRS.ControlUtilities
 Partial Public Class FrmGenericEditMain
     Inherits CAIRSMainFormBase
     Implements IUniqueToolbarProvider
+    Implements UIHelper.AssignedEquipment.IRelatedInfo
 
     ''' <summary>Called after the record was saved or deleted (the opening list reloads).</summary>
     Public Delegate Sub Callback()
@@ -30,7 +31,7 @@ Partial Public Class FrmGenericEditMain
     Protected m_parentRecordGuid As Guid
     Protected m_allowEditParent As Boolean
     ''' <summary>Closing asks whether to save the changes (False: close without asking).</summary>
-    Protected doesSaveChangesPrompt As Boolean = True
+    Protected Friend doesSaveChangesPrompt As Boolean = True
     Private m_closingAfterSave As Boolean
 
 #Region "Construction"
@@ -127,6 +128,59 @@ Partial Public Class FrmGenericEditMain
         Return frm.SaveData()
     End Function
 
+    ''' <summary>
+    ''' A field of the record shown, by column name (Nothing before the details are loaded);
+    ''' setting it changes the field in the details form.
+    ''' </summary>
+    Default Public Shadows Property Item(ByVal fieldName As String) As Object
+        Get
+            If m_frmDetails Is Nothing OrElse m_frmDetails.amcDetails Is Nothing Then Return Nothing
+            Return m_frmDetails.CurrentFieldValue(fieldName)
+        End Get
+        Set(ByVal value As Object)
+            If m_frmDetails Is Nothing OrElse m_frmDetails.amcDetails Is Nothing Then Exit Property
+            m_frmDetails.CurrentFieldValue(fieldName) = value
+        End Set
+    End Property
+
+    ''' <summary>A field of the record shown, by its schema field (the column of the field's name).</summary>
+    Default Public Shadows Property Item(ByVal field As [Enum]) As Object
+        Get
+            Return Item(field.ToString)
+        End Get
+        Set(ByVal value As Object)
+            Item(field.ToString) = value
+        End Set
+    End Property
+
+    ''' <summary>The key of the record in the details form (Guid.Empty for a new record not yet saved).</summary>
+    Public ReadOnly Property DetailFormGuidFieldValue As Guid
+        Get
+            Return GuidFieldValue
+        End Get
+    End Property
+
+    ''' <summary>True when the record is edited for a work order (WorkOrderGUID or WorkOrderInfo set).</summary>
+    Public ReadOnly Property WorkOrderAttached As Boolean
+        Get
+            Return WorkOrderGUID <> Guid.Empty OrElse WorkOrderInfo IsNot Nothing
+        End Get
+    End Property
+
+    ''' <summary>True when a tab's form (a list of related records) has changes not yet saved.</summary>
+    Protected Function StandardDataFormHasChanges(ByVal frm As IStandardDataForm) As Boolean
+        Return frm IsNot Nothing AndAlso frm.HasChanges
+    End Function
+
+    ''' <summary>
+    ''' Fills a popup menu of the ribbon with the records of a list action for the record (one item
+    ''' per row, by valueField, then "Manage Items..." with managementAction); menuData is loaded
+    ''' when Nothing and handed back for reuse.
+    ''' </summary>
+    Protected Sub LoadPopupMenuWithChildren(ByVal popupKey As String, ByVal listAction As String, ByVal recordGuid As Guid, ByVal valueField As String, ByVal managementAction As String, ByRef menuData As DataSet)
+        ToolHelper.LoadPopupMenuToolWithChildren(popupKey, listAction, recordGuid, valueField, managementAction, menuData)
+    End Sub
+
     ''' <summary>What the window calls back after a save (the list that opened it refreshes).</summary>
     Protected ReadOnly Property CallbackAddress As Callback
         Get
@@ -178,18 +232,45 @@ Partial Public Class FrmGenericEditMain
     ''' equipment); a window whose record names no site gives Guid.Empty, and callers then use
     ''' ParentSiteGUID.
     ''' </summary>
-    Friend Overridable ReadOnly Property SiteGuidSelected As Guid
+    Friend Overridable ReadOnly Property SiteGuidSelected As Guid Implements UIHelper.AssignedEquipment.IRelatedInfo.SiteGuidSelected
         Get
             Return Guid.Empty
         End Get
     End Property
 
     ''' <summary>The organization chosen on the record being edited (Guid.Empty when its record names none).</summary>
-    Friend Overridable ReadOnly Property OrganizationGuidSelected As Guid
+    Friend Overridable ReadOnly Property OrganizationGuidSelected As Guid Implements UIHelper.AssignedEquipment.IRelatedInfo.OrganizationGuidSelected
         Get
             Return Guid.Empty
         End Get
     End Property
+
+    ''' <summary>The subscriber chosen on the record being edited (Guid.Empty when its record names none).</summary>
+    Friend Overridable ReadOnly Property SubscriberGuidSelected As Guid Implements UIHelper.AssignedEquipment.IRelatedInfo.SubscriberGuidSelected
+        Get
+            Return Guid.Empty
+        End Get
+    End Property
+
+    ''' <summary>The work order the record is edited for (WorkOrderGUID; Guid.Empty: none), for the records added under it.</summary>
+    Friend Overridable ReadOnly Property WorkOrderGuidSelected As Guid Implements UIHelper.AssignedEquipment.IRelatedInfo.WorkOrderGuidSelected
+        Get
+            Return WorkOrderGUID
+        End Get
+    End Property
+
+    ''' <summary>True while the record has not been saved yet (or no record is loaded).</summary>
+    Public ReadOnly Property IsNewRecord As Boolean Implements UIHelper.AssignedEquipment.IRelatedInfo.IsNewRecord
+        Get
+            Return m_frmDetails Is Nothing OrElse m_frmDetails.IsNewRecord
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The billing account (and which charges) that charge lines added on the record's account
+    ''' tabs are filled from; set by the window that opens this one, or by the account binding.
+    ''' </summary>
+    Public Property FillAccountingEntryInfo As UIHelper.Account.Binding.FillFromAccountValues Implements UIHelper.AssignedEquipment.IRelatedInfo.FillAccountingEntryInfo
 
 #End Region
 
@@ -299,6 +380,8 @@ Partial Public Class FrmGenericEditMain
         Main.PositionToMainForm(Me, True)
         ShowDetails(False)
         ShowFormAfterDetailsLoadedSuccessfully()
+        ListMenuReportsIfAvailable()
+        ListFileAttachmentsIfAvailable()
     End Sub
 
     ''' <summary>Runs after the record was loaded and the window shown.</summary>
@@ -400,6 +483,7 @@ Partial Public Class FrmGenericEditMain
     Protected Overridable Function SaveAll_AfterSave(ByRef formWillCloseAfterSuccessfulSave As Boolean) As Boolean
         m_detailRecordGUID = m_frmDetails.GuidFieldValue
         InitCallBack()
+        ListFileAttachmentsIfAvailable()
         RaiseFormDataUpdatedEvent(Me)
         If formWillCloseAfterSuccessfulSave Then
             m_closingAfterSave = True
@@ -474,6 +558,7 @@ Partial Public Class FrmGenericEditMain
         End If
         ListClearAttachedForms()
         m_frmDetails.LoadDetails(DetailRecordGUID)
+        ListFileAttachmentsIfAvailable()
     End Sub
 
     ''' <summary>Closes the other views of the record (they are loaded again when shown).</summary>
@@ -566,6 +651,7 @@ Partial Public Class FrmGenericEditMain
                 Case Else
                     Dim handled As Boolean = False
                     ManageToolClick_Export(clickedToolName, handled)
+                    If Not handled Then ManageToolClick_Groups(clickedToolName, handled)
                     If Not handled Then ManageCustomActions(sender, e)
             End Select
         Catch ex As Exception
@@ -593,6 +679,221 @@ Partial Public Class FrmGenericEditMain
 
     Public Sub SaveDockManagerLayout(ByVal p_layoutManager As DockManager.LayoutManager) Implements IUniqueToolbarProvider.SaveDockManagerLayout
         If p_layoutManager IsNot Nothing Then p_layoutManager.SaveLastLayout()
+    End Sub
+
+#End Region
+
+    Public Const MenuReportGroupKey As String = "MenuReports"
+    Public Const MenuReportListToolKey As String = "MenuReportList"
+    Public Const MenuReportNewToolKey As String = "MenuReportNew"
+    Public Const FileAttachmentsGroupKey As String = "FileAttachments"
+    Public Const FileAttachmentListToolKey As String = "FileAttachmentList"
+    Public Const AttachFileToolKey As String = "AttachFile"
+    Public Const AttachFileLinkToolKey As String = "AttachFileLink"
+
+    ''' <summary>The attachments listed in the ribbon, by the key of their menu item.</summary>
+    Private m_listedAttachments As New Dictionary(Of String, Unique.Meta.Custom.AttachmentListItem)
+    ''' <summary>The reports listed in the ribbon, by the key of their menu item.</summary>
+    Private m_listedMenuReports As New Dictionary(Of String, Unique.CAIRS.WPF.Areas.Reporting.ReportItemViewModel)
+
+#Region "Menu reports"
+
+    ''' <summary>
+    ''' Adds the Reports group: a list of the reports of the window's menu (filled when the record
+    ''' is shown, from MenuReportViewModel) and a button that starts a new report of the menu.
+    ''' </summary>
+    Public Shared Sub AddMenuReportGroup(ByVal settings As UltraToolbar.ToolHelper)
+        settings.BeginNewGroup()
+        settings.AddPopupMenuTool(MenuReportListToolKey, "Reports", My.Resources.Images.Reports_32, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large)
+        settings.AddButtonTool(MenuReportNewToolKey, "New Report", My.Resources.Images.Report_Template_Add_32, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large)
+        settings.FinishNewGroup(MenuReportGroupKey, "Reports")
+    End Sub
+
+    ''' <summary>
+    ''' Lists the favorites and reports of MenuReportViewModel under the Reports tool; a window
+    ''' without that group or without a report menu shows the group disabled.
+    ''' </summary>
+    Protected Sub ListMenuReportsIfAvailable()
+        Dim popup As Infragistics.Win.UltraWinToolbars.PopupMenuTool = TryCast(m_Toolbar.ToolResolved(MenuReportListToolKey, False), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
+        If popup Is Nothing Then Exit Sub
+
+        ClearListedItems(popup, m_listedMenuReports.Keys)
+        m_listedMenuReports.Clear()
+
+        Dim model As Unique.CAIRS.WPF.Areas.Reporting.ReportMenuViewModel = MenuReportViewModel
+        If model IsNot Nothing AndAlso model.FavoriteList Is Nothing Then model.LoadFavoriteList()
+        Dim items As New List(Of Unique.CAIRS.WPF.Areas.Reporting.ReportItemViewModel)
+        If model IsNot Nothing Then
+            If model.FavoriteList IsNot Nothing Then items.AddRange(model.FavoriteList)
+            If model.ReportList IsNot Nothing Then items.AddRange(model.ReportList)
+        End If
+
+        For Each item As Unique.CAIRS.WPF.Areas.Reporting.ReportItemViewModel In items
+            If item Is Nothing OrElse String.IsNullOrEmpty(item.Key) Then Continue For
+            Dim itemKey As String = ListItemKey(item.Key, MenuReportListToolKey)
+            If m_listedMenuReports.ContainsKey(itemKey) Then Continue For
+            m_listedMenuReports.Add(itemKey, item)
+            AddListItem(popup, itemKey, If(String.IsNullOrEmpty(item.Caption), item.Key, item.Caption), My.Resources.Images.Report_Template_16)
+        Next
+
+        popup.SharedProps.Enabled = (m_listedMenuReports.Count > 0)
+        Dim newTool As Infragistics.Win.UltraWinToolbars.ToolBase = m_Toolbar.ToolResolved(MenuReportNewToolKey, False)
+        If newTool IsNot Nothing Then newTool.SharedProps.Enabled = (model IsNot Nothing AndAlso model.SupportsCustomReporting)
+    End Sub
+
+    ''' <summary>Hands a report picked in the Reports list to the report menu, which runs it for its host.</summary>
+    Private Sub GenerateMenuReport(ByVal itemKey As String)
+        Dim item As Unique.CAIRS.WPF.Areas.Reporting.ReportItemViewModel = Nothing
+        If MenuReportViewModel Is Nothing OrElse Not m_listedMenuReports.TryGetValue(itemKey, item) Then Exit Sub
+        MenuReportViewModel.ManageReportActionClicked(item, Unique.CAIRS.WPF.Areas.Reporting.Action.GenerateReport)
+    End Sub
+
+    ''' <summary>Starts a new report of the window's menu.</summary>
+    Private Sub CreateMenuReport()
+        If MenuReportViewModel Is Nothing OrElse Not MenuReportViewModel.SupportsCustomReporting Then
+            DisplayMessage.ShowMessage("Reports cannot be created from this location.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        MenuReportViewModel.ManageReportActionClicked(Nothing, Unique.CAIRS.WPF.Areas.Reporting.Action.AddReport)
+    End Sub
+
+#End Region
+
+#Region "File attachments"
+
+    ''' <summary>
+    ''' Adds the File Attachments group: the files attached to the record (filled when the record
+    ''' is shown), Attach File and Link to File. The attach buttons are enabled only for a user who
+    ''' may add attachments and change records of the window's kind (the actions' update key).
+    ''' </summary>
+    Public Shared Sub AddFileAttachmentsGroup(ByVal settings As UltraToolbar.ToolHelper, ByVal recordActions As IActionBasic)
+        settings.BeginNewGroup()
+        settings.AddPopupMenuTool(FileAttachmentListToolKey, "Attachments", My.Resources.Images.Attach_File_32, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large)
+        Dim attachTool As Infragistics.Win.UltraWinToolbars.ButtonTool = settings.AddButtonTool(AttachFileToolKey, "Attach File", My.Resources.Images.Attach_File_16, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Default)
+        Dim linkTool As Infragistics.Win.UltraWinToolbars.ButtonTool = settings.AddButtonTool(AttachFileLinkToolKey, "Link to File", My.Resources.Images.Attach_File_16, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Default)
+        settings.FinishNewGroup(FileAttachmentsGroupKey, "File Attachments")
+
+        Dim privileges = Unique.Framework.SystemSetting.Data.ApplicationData.Privileges
+        Dim mayAttach As Boolean = True
+        If privileges IsNot Nothing Then
+            mayAttach = privileges.CoreUser.AllowAddFileAttachments
+            If mayAttach AndAlso recordActions IsNot Nothing AndAlso Not String.IsNullOrEmpty(recordActions.UpdateKey) Then mayAttach = privileges.ActionAllowed(recordActions.UpdateKey)
+        End If
+        If attachTool IsNot Nothing Then attachTool.SharedProps.Enabled = mayAttach
+        If linkTool IsNot Nothing Then linkTool.SharedProps.Enabled = mayAttach
+    End Sub
+
+    ''' <summary>
+    ''' Lists the files attached to the shown record under the Attachments tool (loaded in the
+    ''' background). Nothing is done for a window without that group, a record not saved yet or a
+    ''' user who may not list attachments.
+    ''' </summary>
+    Protected Sub ListFileAttachmentsIfAvailable()
+        Dim popup As Infragistics.Win.UltraWinToolbars.PopupMenuTool = TryCast(m_Toolbar.ToolResolved(FileAttachmentListToolKey, False), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
+        If popup Is Nothing Then Exit Sub
+        Dim recordGuid As Guid = DetailRecordGUID
+        If recordGuid = Guid.Empty OrElse Not Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.CoreUser.AllowListFileAttachments Then
+            ShowFileAttachmentList(popup, New List(Of Unique.Meta.Custom.AttachmentListItem))
+            Exit Sub
+        End If
+
+        Dim state As New Unique.Utilities.ModelState("FileAttachments.LIST")
+        state.HashTable("GUID") = recordGuid
+        WinController.TransferControlAsync(state, New Unique.CoreBase.Root.Interfaces.TransferControlAsyncCompleted(AddressOf ListFileAttachments_Completed))
+    End Sub
+
+    Private Sub ListFileAttachments_Completed(ByVal sender As Object, ByVal e As Unique.Utilities.ModelState)
+        If Me.IsDisposed Then Exit Sub
+        If e.Exception IsNot Nothing Then
+            DisplayMessage.ShowErrorForm(Me, New ApplicationException("Failed to load file attachments", e.Exception))
+            Exit Sub
+        End If
+        Dim popup As Infragistics.Win.UltraWinToolbars.PopupMenuTool = TryCast(m_Toolbar.ToolResolved(FileAttachmentListToolKey, False), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
+        If popup Is Nothing Then Exit Sub
+        ShowFileAttachmentList(popup, If(TryCast(e.HashTable("DTOList"), List(Of Unique.Meta.Custom.AttachmentListItem)), New List(Of Unique.Meta.Custom.AttachmentListItem)))
+    End Sub
+
+    ''' <summary>One item per file: its name and size; the tool is disabled when the record has none.</summary>
+    Private Sub ShowFileAttachmentList(ByVal popup As Infragistics.Win.UltraWinToolbars.PopupMenuTool, ByVal attachments As List(Of Unique.Meta.Custom.AttachmentListItem))
+        ClearListedItems(popup, m_listedAttachments.Keys)
+        m_listedAttachments.Clear()
+        For Each attachment As Unique.Meta.Custom.AttachmentListItem In attachments
+            Dim itemKey As String = ListItemKey(attachment.GUID.ToString, FileAttachmentListToolKey)
+            If m_listedAttachments.ContainsKey(itemKey) Then Continue For
+            m_listedAttachments.Add(itemKey, attachment)
+            Dim caption As String = String.Concat(Unique.Utilities.FileHelperFunctions.GetFileNameFromFullPathAndFile(attachment.FileName), FileAttachmentControl.GetFileSizeText(attachment.OriginalFileSize))
+            AddListItem(popup, itemKey, caption, My.Resources.Images.Attach_File_16)
+        Next
+        popup.SharedProps.Enabled = (m_listedAttachments.Count > 0)
+    End Sub
+
+    ''' <summary>Opens a file picked in the Attachments list (an external link from its shared folder).</summary>
+    Private Sub OpenListedFileAttachment(ByVal itemKey As String)
+        Dim attachment As Unique.Meta.Custom.AttachmentListItem = Nothing
+        If Not m_listedAttachments.TryGetValue(itemKey, attachment) Then Exit Sub
+        FileAttachmentControl.OpenFileAttachment(attachment, False, Me)
+    End Sub
+
+    ''' <summary>Attaches a file (or a link to it) to the saved record, then lists the attachments again.</summary>
+    Private Sub AttachFileToRecord(ByVal isExternalLink As Boolean)
+        If Not RecordExistsVerification() Then Exit Sub
+        Try
+            Dim fileDTO As Unique.DTO.Table.FileAttachments.DTOBasic = FileAttachmentControl.BrowseFileAttachment(isExternalLink, DetailRecordGUID, Me)
+            If fileDTO Is Nothing Then Exit Sub
+            FileAttachmentControl.SaveFileAttachment(fileDTO)
+            ListFileAttachmentsIfAvailable()
+        Catch ex As Unique.Utilities.UniqueException
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Common"
+
+    ''' <summary>The key of a listed item: value_listKey_LISTITEM (the ribbon's convention for list children).</summary>
+    Private Shared Function ListItemKey(ByVal value As String, ByVal listToolKey As String) As String
+        Return value & "_" & listToolKey & UltraToolbar.ToolHelper.ListItemSuffix
+    End Function
+
+    Private Sub AddListItem(ByVal popup As Infragistics.Win.UltraWinToolbars.PopupMenuTool, ByVal itemKey As String, ByVal caption As String, ByVal image As Bitmap)
+        Dim manager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = m_Toolbar.UltraToolbarsManager1
+        If manager.Tools.Exists(itemKey) Then
+            ' Listed before (the list was cleared): the tool is kept by the ribbon and shown again.
+            Dim tool As Infragistics.Win.UltraWinToolbars.ToolBase = popup.Tools.AddTool(itemKey)
+            tool.SharedProps.Caption = caption
+        Else
+            ToolHelper.AddToolToPopupMenu(popup, itemKey, caption, image)
+        End If
+    End Sub
+
+    Private Shared Sub ClearListedItems(ByVal popup As Infragistics.Win.UltraWinToolbars.PopupMenuTool, ByVal itemKeys As IEnumerable(Of String))
+        For Each itemKey As String In itemKeys.ToList()
+            If popup.Tools.Exists(itemKey) Then popup.Tools.Remove(popup.Tools(itemKey))
+        Next
+    End Sub
+
+    ''' <summary>The clicks of the report and attachment groups; handled tells whether the key was theirs.</summary>
+    Private Sub ManageToolClick_Groups(ByVal toolKey As String, ByRef handled As Boolean)
+        handled = True
+        Select Case toolKey
+            Case MenuReportNewToolKey
+                CreateMenuReport()
+            Case AttachFileToolKey
+                AttachFileToRecord(False)
+            Case AttachFileLinkToolKey
+                AttachFileToRecord(True)
+            Case MenuReportListToolKey, FileAttachmentListToolKey
+                ' The list tools only drop down.
+            Case Else
+                If m_listedMenuReports.ContainsKey(toolKey) Then
+                    GenerateMenuReport(toolKey)
+                ElseIf m_listedAttachments.ContainsKey(toolKey) Then
+                    OpenListedFileAttachment(toolKey)
+                Else
+                    handled = False
+                End If
+        End Select
     End Sub
 
 #End Region

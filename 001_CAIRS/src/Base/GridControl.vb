@@ -8,7 +8,7 @@ Imports Infragistics.Win.UltraWinGrid
 ''' (captions, hidden and read-only columns), lets the user group by columns when AllowCustomGroupBy
 ''' is set, and passes on the grid events the forms handle.
 ''' </summary>
-Public Class GridControl
+Partial Public Class GridControl
     Inherits UserControl
     Implements Unique.Utilities.BaseClass.IWaitConfigCustom
 

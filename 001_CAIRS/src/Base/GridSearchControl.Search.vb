@@ -221,6 +221,18 @@ Partial Public Class GridSearchControl
         InitControl_BandMenu()
     End Sub
 
+    ''' <summary>
+    ''' A custom search over the columns of the manager's table (no grid is filtered): each search
+    ''' goes to the manager (its Search event) and to PerformCustomSearch.
+    ''' </summary>
+    Public Sub InitControl(ByVal p_searchManager As ControlUtilities.GridSearchControlHelper.SearchManager)
+        m_gridControl = Nothing
+        m_treeController = Nothing
+        m_customSearchManager = p_searchManager
+        m_doCustomSearch = True
+        InitControl_Common(Nothing, String.Empty, True, False)
+    End Sub
+
     Private Sub InitControl_Common(ByVal grid As UltraGrid, ByVal searchText As String, ByVal showSearchBox As Boolean, ByVal lockEditing As Boolean)
         m_uniqueGrid = grid
         m_ultraGrid = grid
@@ -308,6 +320,7 @@ Partial Public Class GridSearchControl
         TurnOnLoading()
         Try
             If m_doCustomSearch Then
+                If m_customSearchManager IsNot Nothing Then m_customSearchManager.DoSearch(GetSearchString(StartsWith:=False), m_SearchText)
                 RaiseEvent PerformCustomSearch(Me, EventArgs.Empty)
             ElseIf m_treeController IsNot Nothing Then
                 m_treeController.Search(If(m_selectedTreeBand, m_treeController.PrimaryBand), m_SearchText)

@@ -59,7 +59,7 @@ namespace Unique.CAIRS.Metadata_Actions
         {
             // Validation and splitting happen first, so only entries that passed are merged.
             MetadataForImport importResult = ValidateNonSchemaMetadata(fileList);
-            MetaDB        db           = MetaDB.NewInternal("(CairsWeb non-Schema-Metadata Import)", Guid.NewGuid(), false);
+            MetaDB        db           = MetaDB.NewInternal("(CairsWeb non-Schema-Metadata Import)", Guid.NewGuid());
 
             // The contents of this key list are passed to MergeStorage as given.
             List<byte> diffKeys = new List<byte>
@@ -68,7 +68,7 @@ namespace Unique.CAIRS.Metadata_Actions
             };
             // Only the OtherMetadata half is merged here. The SchemaMetadata half is left out of
             // this import.
-            db.MergeStorage(importResult.ParsedMetadata.OtherMetadata, false,       true,         null,    diffKeys,       null,      true);
+            db.MergeStorage(importResult.ParsedMetadata.OtherMetadata, false,       true,         null,    diffKeys,       null);
 
             return importResult.ResultSet;
         }

@@ -203,6 +203,14 @@ Partial Public Class Keys
 			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.Assigned_Switch), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.TrueValue)
 			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.Date_Last_Deleted), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.TrueValue)
 			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.Months_Before_Reuse), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.TrueValue)
+			' The columns the directory number picker (024) reads; hidden in this list.
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumber), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumberState), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.DeviceName), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.PortDescription), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.SubscriberStatus), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.ServiceProvider), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
+			Fill__SingleField(displaySchema.DisplayTable, displayKey, schemaItem.ViewFieldItem(DirectoryNumberBySwitchAndSiteForVoIp.Fields.Community), IsReadonly.ForExistingRecords, schemaItem.ViewName, Visibility.FalseValue)
 			displaySchema.DisplayTable.TableName = schemaItem.ViewName
 		End Sub
 	End Class

@@ -22,6 +22,8 @@ Public Class Assignment
         StandardDirectoryGUID
         StandardSetGUID
         Connection_Sequence
+        Guid_CarrierGuid
+        Install_Date
     End Enum
 #End Region
 
@@ -68,6 +70,8 @@ Public Class Assignment
         ' Defaults to zero, so rows added without a sequence all share the same load position.
         m_DbFields.Add(New DBField(TableName, Fields.Connection_Sequence.ToString(), True, GetType(Integer), , DbFieldDefault.Zero, , , ,
                                    "Provides a default order in which the connectivity is loaded."))
+        m_DbFields.Add(New DBField(TableName, Fields.Guid_CarrierGuid.ToString, False, GetType(Guid), , , , , , "The carrier of the assignment."))
+        m_DbFields.Add(New DBField(TableName, Fields.Install_Date.ToString, False, GetType(DateTime), , , , , , "The install date of the assignment."))
 
         Return m_DbFields
     End Function

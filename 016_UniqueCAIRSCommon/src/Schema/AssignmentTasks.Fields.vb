@@ -53,6 +53,9 @@ Namespace Schema
             Optional_Stop
             AttnMsg
             IsRequiredInWorkFlow
+            AutomatedUpdate
+            SchedulingOptions
+            SiteLocationGUID
         End Enum
     End Class
 End Namespace

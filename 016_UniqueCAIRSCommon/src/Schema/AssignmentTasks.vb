@@ -184,6 +184,9 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Fields.AttnMsg.ToString, False, GetType(System.String), , Unique.Utilities.DbFieldDefault.None, , , , "Special message when sending to user."))
             ' Required, but it defaults to False when no value is given.
             m_DbFields.Add(New DBField(Me.TableName, Fields.IsRequiredInWorkFlow.ToString, True, GetType(Boolean), , Unique.Utilities.DbFieldDefault.False, , , , "Indicates whether this Work Center was defined as Required in the Work Flow."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.AutomatedUpdate.ToString, False, GetType(Boolean), , , , , , "Whether the work center step is updated automatically."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.SchedulingOptions.ToString, False, GetType(Byte), , , , , , "The scheduling options of the work center step."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.SiteLocationGUID.ToString, False, GetType(System.Guid), , , , , , "The site location of the work center step."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields() As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields

@@ -92,6 +92,9 @@ Partial Public Class BillOverlay
         ''' Datetime
         ''' </summary>
         Element_Inclusion_End_Date
+        BottomPosition
+        RightPosition
+        image_type
     End Enum
 
 #End Region '/Fields
@@ -182,6 +185,9 @@ Partial Public Class BillOverlay
 
         Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Element_Inclusion_Start_Date.ToString, False, GetType(Date)))
         Me.m_DbFields.Add(New DBField(Me.TableName, Fields.Element_Inclusion_End_Date.ToString, False, GetType(Date)))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.BottomPosition.ToString, False, GetType(Decimal), , , , , , "The bottom position of the element."))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.RightPosition.ToString, False, GetType(Decimal), , , , , , "The right position of the element."))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.image_type.ToString, False, GetType(Short), , , , , , "The image type of the element."))
 
         Return Me.m_DbFields
     End Function

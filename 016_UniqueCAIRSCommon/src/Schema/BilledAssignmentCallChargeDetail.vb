@@ -49,6 +49,9 @@ Namespace Schema
             BilledHistoryGUID
             Cost
             Mission_Funded_Cost
+            BilledAssignmentGUID
+            CostDetailGUID
+            Reimbursable
         End Enum
 
         ''' <summary>
@@ -85,6 +88,10 @@ Namespace Schema
                                        GetType(System.Decimal),
                                        p_fieldDefaultValue:=DbFieldDefault.FromForeignKeyOrCreateNew,
                                        p_fieldDescription:="The billed mission-funded cost for this call."))
+
+            m_DbFields.Add(New DBField(TableName, Fields.BilledAssignmentGUID.ToString, False, GetType(System.Guid), p_fieldDescription:="The billed assignment the call was charged to."))
+            m_DbFields.Add(New DBField(TableName, Fields.CostDetailGUID.ToString, False, GetType(System.Guid), p_fieldDescription:="The cost detail the charge came from."))
+            m_DbFields.Add(New DBField(TableName, Fields.Reimbursable.ToString, False, GetType(System.Boolean), p_fieldDescription:="Whether the charge is reimbursable."))
 
             Return m_DbFields
         End Function

@@ -206,6 +206,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
     Public Enum Fields
         BilledAssignmentGUID
         SetButtonGUID
+        SetGUID
     End Enum
 
 
@@ -230,6 +231,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
         m_DbFields = New DBFieldCollection
         m_DbFields.Add(New DBField(Me.TableName, BilledAssignmentSetButtonAssoc.Fields.BilledAssignmentGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.NewGuid))
         m_DbFields.Add(New DBField(Me.TableName, BilledAssignmentSetButtonAssoc.Fields.SetButtonGUID.ToString, True, GetType(System.Guid), 0, DbFieldDefault.NewGuid, Nothing, Nothing, 0, "", False, Nothing, False, Nothing, Nothing))
+        m_DbFields.Add(New DBField(Me.TableName, BilledAssignmentSetButtonAssoc.Fields.SetGUID.ToString, False, GetType(System.Guid), , , , , , "Set of the associated button (018 switch sync reads a set's button associations by it)"))
 
         Return m_DbFields
     End Function

@@ -79,6 +79,48 @@ Partial Public Class BilledHistory
         m_DbFields.Add(New DBField(TableName, Fields.BilledSubscriberCharges.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total charges billed to the subscribers of this bill."))
         m_DbFields.Add(New DBField(TableName, Fields.BilledMemo1.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the first memo amount of this bill."))
         m_DbFields.Add(New DBField(TableName, Fields.BilledMemo2.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the second memo amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.AdjustmentAmount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the adjustment amount amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.AfterTaxCallCredits.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the after tax call credits amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.AfterTaxVendorCredits.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the after tax vendor credits amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.AfterTax_Other_Federal_Excise.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the after tax other federal excise amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.AfterTax_Other_Federal_Fee.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the after tax other federal fee amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.AfterTax_Other_Federal_Tax.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the after tax other federal tax amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Bill_Id.ToString, False, GetType(Integer), 0, DbFieldDefault.MaintainOnRefresh, , , , "The sequence number of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.BillingCycleDay.ToString, False, GetType(Byte), 0, DbFieldDefault.MaintainOnRefresh, , , , "The day of the month on which the billing cycle of this bill ends."))
+        m_DbFields.Add(New DBField(TableName, Fields.CallAccount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the call account amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.CarrierFundedCostThisBill.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the carrier funded cost this bill amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Carrier_CallCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the carrier call charge amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Carrier_OneTimeCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the carrier one time charge amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Carrier_RecurringCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the carrier recurring charge amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Company_Charge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the company charge amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.CreditAccount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the credit account amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.CreditAmount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the credit amount amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.CurrentStatementDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the current statement date of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.IsRolledBack.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "The date this bill was rolled back; empty while the bill stands."))
+        m_DbFields.Add(New DBField(TableName, Fields.LastEditDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "The date and time this bill record was last changed."))
+        m_DbFields.Add(New DBField(TableName, Fields.LastStatementDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the last statement date of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.LineAccount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the line account amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.ListAccount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the list account amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.MissionGroupCurrent.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the mission group current amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.NonReimbursableBalance.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the non reimbursable balance amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.NonReimbursableCalls.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the non reimbursable calls amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.OriginalEndDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the original end date of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.OriginalStartDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the original start date of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.OtherCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the other charge amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.PreviousPaymentAmount.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the previous payment amount amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.ReimbursableBalance.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable balance amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.ReimbursableCalls.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable calls amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Reimbursable_AfterTaxCallCredits.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable after tax call credits amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Reimbursable_AfterTaxVendorCredits.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable after tax vendor credits amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Reimbursable_TotalBalanceForward.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable total balance forward amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Reimbursable_VendorCharges.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable vendor charges amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.Reimbursable_VendorCreditsDue.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reimbursable vendor credits due amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.StatementBalance.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the statement balance amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalMinimumCost.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the total minimum cost amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.UnPaidNonReimbursableBalance.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the un paid non reimbursable balance amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.UniqueCreatedDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "The date and time this bill record was created."))
+        m_DbFields.Add(New DBField(TableName, Fields.VendorChargesDue.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the vendor charges due amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.VendorCreditsDue.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the vendor credits due amount of this bill."))
 
         Return m_DbFields
     End Function
@@ -180,6 +222,48 @@ Partial Public Class BilledHistory
         BilledSubscriberCharges
         BilledMemo1
         BilledMemo2
+        AdjustmentAmount
+        AfterTaxCallCredits
+        AfterTaxVendorCredits
+        AfterTax_Other_Federal_Excise
+        AfterTax_Other_Federal_Fee
+        AfterTax_Other_Federal_Tax
+        Bill_Id
+        BillingCycleDay
+        CallAccount
+        CarrierFundedCostThisBill
+        Carrier_CallCharge
+        Carrier_OneTimeCharge
+        Carrier_RecurringCharge
+        Company_Charge
+        CreditAccount
+        CreditAmount
+        CurrentStatementDate
+        IsRolledBack
+        LastEditDate
+        LastStatementDate
+        LineAccount
+        ListAccount
+        MissionGroupCurrent
+        NonReimbursableBalance
+        NonReimbursableCalls
+        OriginalEndDate
+        OriginalStartDate
+        OtherCharge
+        PreviousPaymentAmount
+        ReimbursableBalance
+        ReimbursableCalls
+        Reimbursable_AfterTaxCallCredits
+        Reimbursable_AfterTaxVendorCredits
+        Reimbursable_TotalBalanceForward
+        Reimbursable_VendorCharges
+        Reimbursable_VendorCreditsDue
+        StatementBalance
+        TotalMinimumCost
+        UnPaidNonReimbursableBalance
+        UniqueCreatedDate
+        VendorChargesDue
+        VendorCreditsDue
     End Enum
 
 

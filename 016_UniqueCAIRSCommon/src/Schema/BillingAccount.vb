@@ -101,6 +101,22 @@ Namespace Schema
             Phone = 7
             prepaid
             postpaid
+            City
+            Commercial
+            Contract
+            Enterprise
+            Expense
+            GSA
+            Government
+            Mission
+            NATO
+            Normal
+            OCPCorporate
+            PCARD
+            Personal
+            Product
+            Source
+            Standard
         End Enum
 
         ''' <summary>

@@ -32,6 +32,9 @@ Partial Public Class BillingAccountAdjustment
         SiteGUID
         OrganizationGUID
         Note
+        CalculatedAmount
+        FinalCharge
+        endDate
     End Enum
 
     ''' <summary>
@@ -71,6 +74,9 @@ Partial Public Class BillingAccountAdjustment
                                    p_fieldDescription:="The related organization for this adjustment."))
 
         m_DbFields.Add(New DBField(TableName, Fields.Note.ToString, False, GetType(String), p_fieldDescription:="A note related to this adjustment."))
+        m_DbFields.Add(New DBField(TableName, Fields.CalculatedAmount.ToString, False, GetType(Decimal), , , , , , "The calculated amount of the adjustment."))
+        m_DbFields.Add(New DBField(TableName, Fields.FinalCharge.ToString, False, GetType(Decimal), , , , , , "The final charge of the adjustment."))
+        m_DbFields.Add(New DBField(TableName, Fields.endDate.ToString, False, GetType(DateTime), , , , , , "The end date of the adjustment."))
         Return m_DbFields
     End Function
 

@@ -27,6 +27,7 @@ Partial Public Class BillingAccountExcludeCallTypes
         BillingAccountGUID
         CallTypeGUID
         Exclude_From_Bill
+        CallTypeAutoBill
     End Enum
 
     Private Function GetFields() As DBFieldCollection
@@ -44,6 +45,7 @@ Partial Public Class BillingAccountExcludeCallTypes
         ' set.
         m_DbFields.Add(New DBField(TableName, Fields.Exclude_From_Bill.ToString, True, GetType(Boolean), , DbFieldDefault.Zero,
                                     p_fieldDescription:="Include in printed bill or not."))
+        m_DbFields.Add(New DBField(TableName, Fields.CallTypeAutoBill.ToString, False, GetType(Boolean), , , , , , "Whether the call type is billed automatically."))
 
         Return m_DbFields
     End Function

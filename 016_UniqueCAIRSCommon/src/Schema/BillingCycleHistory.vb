@@ -31,6 +31,8 @@ Public Class BillingCycleHistory
         Total_Incomplete_Bills_Rolled_Back
         Percentage_Completed
         Failed_On_Account
+        AccountGroups
+        LastUpdated
     End Enum
     ''' <summary>
     ''' Stored in the Byte column Status. Only Not_Started is pinned to 0; the rest take 1, 2, 3 by
@@ -42,6 +44,8 @@ Public Class BillingCycleHistory
         Started
         Completed
         Failed
+        RolledBack
+        Partially_Complete
     End Enum
     ''' <summary>
     ''' Stored in the Byte column Start_Type, so AutoStart is 0 and ManualStart is 1. Appending is
@@ -104,6 +108,8 @@ Public Class BillingCycleHistory
         Me.m_DbFields.Add(New DBField(TableName, Fields.Percentage_Completed.ToString, False, GetType(System.Single), , DbFieldDefault.Manual, , , , "This is the percentage of bills completed for this billing cycle."))
         ' Holds at most 255 characters.
         Me.m_DbFields.Add(New DBField(TableName, Fields.Failed_On_Account.ToString, False, GetType(String), 255, DbFieldDefault.Manual, , , , "If the process failed, then this is the account number that it failed on."))
+        m_DbFields.Add(New DBField(TableName, Fields.AccountGroups.ToString, False, GetType(Byte), , , , , , "The number of account groups of the billing cycle run."))
+        m_DbFields.Add(New DBField(TableName, Fields.LastUpdated.ToString, False, GetType(DateTime), , , , , , "The date and time the run was last updated."))
         Return Me.m_DbFields
     End Function
 

@@ -46,6 +46,7 @@ Namespace Schema
       ' Stored as a Byte holding a BillingAccount.Account_Type value. It is required, with a
       ' customized default.
       m_DbFields.Add(New DBField(TableName, Fields.Account_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.Customized_Default, Nothing, Nothing, Nothing, "Determines if this cycle is for official or for unofficial accounts.", False, AccountTypeManager))
+      m_DbFields.Add(New DBField(TableName, Fields.PeriodType.ToString, False, GetType(Byte), , , , , , "The period type of the billing cycle."))
       Return m_DbFields
     End Function
     Private m_DbFields As DBFieldCollection
@@ -137,6 +138,7 @@ Namespace Schema
       Billing_Date
       Due_Date
       Account_Type
+      PeriodType
     End Enum
 
 #End Region

@@ -46,6 +46,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Call_Pickup_Name.ToString, True, GetType(String), 25, p_schemaRelationship:=Nothing, p_fieldDescription:="Provides the Group Name for the selected Call Pick Up Group."))
             ' This is the only optional field, and it allows up to 255 characters.
             m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), 255, p_schemaRelationship:=Nothing, p_fieldDescription:="Provides a Description for the selected Call Pick Up Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.Pickup_Group_Number.ToString, False, GetType(String), 25, p_fieldDescription:="Pickup group number in the switch (named by the SwitchSyncNSetDeviceList view SQL)"))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
@@ -88,6 +89,7 @@ Namespace Schema
             Call_Pickup_Name
             Description
 
+            Pickup_Group_Number
         End Enum
 #End Region
 

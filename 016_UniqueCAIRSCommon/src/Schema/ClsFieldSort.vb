@@ -79,6 +79,29 @@ Partial Public Class SwitchSyncKeyFeatureList
 		FeatureText
 		AltFeatureName
 		AltFeatureText
+		Continuity
+		FeatureActivation
+		FeatureChangeType
+		FeatureGUID
+		FeatureKeyMapFeatIndexGUID
+		FeatureParameterPrefix
+		Hierarchy
+		Insync
+		IsFreeOfCharge
+		KeyDescription
+		KeyFeatureName
+		KeyPressed
+		LEDType
+		ManufacturerFeatureNumber
+		ManufacturerItemDescr
+		Mapped
+		OutOfSync
+		ServiceActive
+		ShelfDescription
+		SlotNumber
+		SwitchFeatureDTID
+		SwitchFeatureTypeID
+		fkmFeatureGUID
 	End Enum
 
 	''' <summary>
@@ -110,6 +133,30 @@ Partial Public Class SwitchSyncKeyFeatureList
 			' GroupNumber is declared as Byte, while ButtonNumber and Button_Type are Int16 and
 			' Activator and Indicator are Boolean.
 			.Add(New DBField(fkmfi.tableName, fkmfi.Fn(FeatureKeyMapFeatIndex.Fields.Group_Number), Fields.GroupNumber.ToString, GetType(Byte)))
+			' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+			.Add(New DBField(String.Empty, "NULL", Fields.Continuity.ToString, GetType(Boolean)))
+			.Add(New DBField(String.Empty, "NULL", Fields.FeatureActivation.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.FeatureChangeType.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.FeatureGUID.ToString, GetType(Guid)))
+			.Add(New DBField(String.Empty, "NULL", Fields.FeatureKeyMapFeatIndexGUID.ToString, GetType(Guid)))
+			.Add(New DBField(String.Empty, "NULL", Fields.FeatureParameterPrefix.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Hierarchy.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Insync.ToString, GetType(Boolean)))
+			.Add(New DBField(String.Empty, "NULL", Fields.IsFreeOfCharge.ToString, GetType(Boolean)))
+			.Add(New DBField(String.Empty, "NULL", Fields.KeyDescription.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.KeyFeatureName.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.KeyPressed.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.LEDType.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.ManufacturerFeatureNumber.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.ManufacturerItemDescr.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Mapped.ToString, GetType(Boolean)))
+			.Add(New DBField(String.Empty, "NULL", Fields.OutOfSync.ToString, GetType(Boolean)))
+			.Add(New DBField(String.Empty, "NULL", Fields.ServiceActive.ToString, GetType(Boolean)))
+			.Add(New DBField(String.Empty, "NULL", Fields.ShelfDescription.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.SlotNumber.ToString, GetType(Int16)))
+			.Add(New DBField(String.Empty, "NULL", Fields.SwitchFeatureDTID.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.SwitchFeatureTypeID.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.fkmFeatureGUID.ToString, GetType(Guid)))
 		End With
 
 		Return m_DbFields

@@ -47,6 +47,14 @@ Partial Public Class SwitchSyncHuntGroupList
 		''' </summary>
 		''' <remarks></remarks>
 		Port_Name
+		HGID
+		HuntGroupMemberList
+		HuntGroupParent
+		LCMD
+		LNO
+		PilotDirHuntGroupGUID
+		SyncCoverageGroupGUID
+		SyncCoverageGroupName
 	End Enum
 
 	Public Sub New()
@@ -87,6 +95,15 @@ Partial Public Class SwitchSyncHuntGroupList
 			.Add(New DBField(shgm.tableName, shgm.Fn(SwitchHuntGroupMember.Fields.Position), Fields.Position.ToString, GetType(Int32)))
 			.Add(New DBField(nasd.tableName, nasd.Fn(NumberPlanListing.Fields.Directory_Number), Fields.Directory_Number.ToString, GetType(String)))
 			.Add(New DBField(pd.tableName, pd.Fn(PortDetail.Fields.Port_Name), Fields.Port_Name.ToString, GetType(String)))
+			' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+			.Add(New DBField(String.Empty, "NULL", Fields.HGID.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.HuntGroupMemberList.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.HuntGroupParent.ToString, GetType(Guid)))
+			.Add(New DBField(String.Empty, "NULL", Fields.LCMD.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.LNO.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.PilotDirHuntGroupGUID.ToString, GetType(Guid)))
+			.Add(New DBField(String.Empty, "NULL", Fields.SyncCoverageGroupGUID.ToString, GetType(Guid)))
+			.Add(New DBField(String.Empty, "NULL", Fields.SyncCoverageGroupName.ToString, GetType(String)))
 		End With
 
 		Return m_DbFields

@@ -38,6 +38,9 @@ Partial Public Class IntercomGroupsBySet
 		Button_Number
 		Intercom_Name
 		Intercom_Address
+		Branch
+		Src
+		Page
 	End Enum
 
 	Public Sub New()

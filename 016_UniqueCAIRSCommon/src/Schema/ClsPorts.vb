@@ -32,6 +32,8 @@ Partial Public Class PortsAll
 		''' </summary>
 		''' <remarks></remarks>
 		Card_Type
+		DN
+		PortGroup
 	End Enum
 
 	Public Sub New()
@@ -65,6 +67,9 @@ Partial Public Class PortsAll
 			.Add(New DBField(pd.tableName, pd.Fn(PortDetail.Fields.Port_Name), Fields.Port_Name.ToString, GetType(String)))
 			' Card_Type is declared as Byte.
 			.Add(New DBField(pd.tableName, pd.Fn(PortDetail.Fields.Card_Type), Fields.Card_Type.ToString, GetType(Byte)))
+			' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+			.Add(New DBField(String.Empty, "NULL", Fields.DN.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.PortGroup.ToString, GetType(Byte)))
 		End With
 
 		Return m_DbFields

@@ -47,6 +47,7 @@ Partial Public Class SetTypesInSetTemplate
 		''' </summary>
 		''' <remarks></remarks>
 		Set_Category
+		SiteLabel
 	End Enum
 
 	Public Sub New()
@@ -83,6 +84,8 @@ Partial Public Class SetTypesInSetTemplate
 			.Add(New DBField(st.tableName, st.Fn(SetTemplate.Fields.SetTypeGUID), Fields.SetTypeGUID.ToString, GetType(Guid)))
 			.Add(New DBField(stype.tableName, stype.Fn(SetType.Fields.Set_Type_Name), Fields.Set_Type_Name.ToString, GetType(String)))
 			.Add(New DBField(stype.tableName, stype.Fn(SetType.Fields.Set_Category), Fields.Set_Category.ToString, GetType(Byte)))
+			' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+			.Add(New DBField(String.Empty, "NULL", Fields.SiteLabel.ToString, GetType(String)))
 		End With
 
 		Return m_DbFields

@@ -66,6 +66,7 @@ Partial Public Class ConferenceCallTicketDetail
         m_DbFields.Add(byteField)
         m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.Connection_To_Requestor_Made_TimeStamp.ToString, False, GetType(System.DateTime), 0, , , , , "Requestor connected Time Stamp"))
         m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.UTC_Connection_To_Requestor_Made_TimeStamp.ToString, False, GetType(System.DateTime), 0, , , , , "ZULU (UTC) Requestor connected Time Stamp"))
+        m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.OperatorStationNumber.ToString, False, GetType(String), 40, , , , , "The station number of the operator."))
 
         Return m_DbFields
 
@@ -158,6 +159,7 @@ Partial Public Class ConferenceCallTicketDetail
         Participants_Call_Record_Status
         Connection_To_Requestor_Made_TimeStamp
         UTC_Connection_To_Requestor_Made_TimeStamp
+        OperatorStationNumber
     End Enum
 
 #End Region

@@ -17,6 +17,11 @@ Namespace Schema
                 SetTemplateGUID
                 SetTypeGUID
                 FeatureKeyMapGUID
+                Primary_Number_Button
+                Set_Name_In_Switch
+                ClassOfServiceGUID
+                ClassOfRestrictionGUID
+                FlexiblySequencedWOPR
             End Enum
         End Class
     End Class

@@ -37,6 +37,7 @@ Namespace Schema
                 Set_Misc_19
                 Set_Misc_20
                 SubscriberGUID
+                TerminalGUID
             End Enum
         End Class
     End Class

@@ -152,6 +152,8 @@ Namespace Schema
                 ' Added last, so SubscriberGUID is the final column of the view, after the twenty
                 ' misc fields.
                 m_DbFields.Add(New DBField(ThisTable.TableName, ThisTable.Fn(SetMain.Fields.SubscriberGUID, False), ConfiguredSets.Fields.SubscriberGUID.ToString, GetType(Guid)))
+                ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+                m_DbFields.Add(New DBField(String.Empty, "NULL", ConfiguredSets.Fields.TerminalGUID.ToString, GetType(Guid)))
 
                 Return m_DbFields
             End Function

@@ -33,6 +33,9 @@ Namespace Schema
             Position            '[GroupSetting(??, "Path Composition")]
             MultiChannelGUID    '[GroupSetting(??, "Path Composition")][AllowNull]
             PathUsageGUID       '[GroupSetting(??, "Path Composition")][ForeignKey(PathUsage.Name.GUID, "Path Usage")][DropDownNew(LogicFields:=.Path_Usage)]
+            CableNumberOrder
+            PathEndGUID
+            TerminalConnectionGUID
 		End Enum
 
 #End Region
@@ -79,6 +82,9 @@ Namespace Schema
             ' Works with the (ConnectionPathGUID, MultiChannelGUID) unique constraint. A path
             ' spread over four strands needs four rows, each with its own MultiChannelGUID.
             m_DbFields.Add(New DBField(TableName, Fields.MultiChannelGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, , , , "For paths that are multi-channel paths, such as fiber strands or ISDN paths, this GUID value allows for duplication of the path across multiple cross path records.  This value does not relate to any other record and is used for contraint enforcement purposes only."))
+            m_DbFields.Add(New DBField(TableName, Fields.CableNumberOrder.ToString, False, GetType(Integer), , , , , , "The cable number order of the path."))
+            m_DbFields.Add(New DBField(TableName, Fields.PathEndGUID.ToString, False, GetType(Guid), , , , , , "The end of the path."))
+            m_DbFields.Add(New DBField(TableName, Fields.TerminalConnectionGUID.ToString, False, GetType(Guid), , , , , , "The terminal connection of the path."))
             ' Kept in a local so CustomDropDown can be set after construction and before the field
             ' is added.
             Dim objDbField As DBField = New DBField(TableName, Fields.PathUsageGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.ParentTblFirstRec, PathUsage.GUIDRelationship, , , "Identifies how the path is being used in the current connectivity.")

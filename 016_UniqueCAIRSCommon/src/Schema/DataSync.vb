@@ -24,6 +24,7 @@ Public Class DataSync
     Public Enum DailyInterval
         Every_Day = 0&
         EveryWeekday = 1&
+        Undefined = 2&
     End Enum
 
     Public Enum DaysofWeek
@@ -75,6 +76,7 @@ Public Class DataSync
     Public Enum MonthInterval
         Day_OfEvery_Month = 0
         The_OfEvery_Month = 1
+        Undefined = 2
     End Enum
 
     Public Enum MonthTheWeekOrder
@@ -94,6 +96,7 @@ Public Class DataSync
         Daily = 0
         Weekly
         Monthly
+        Undefined
     End Enum
 
     Public Enum SwitchDataStatus

@@ -250,6 +250,9 @@ Namespace Schema
             Time_Frame
             Optional_Stop
             PositionInTimeFrame
+            NecessaryforClosure
+            SchedulingOptions
+            SiteLocationGUID
         End Enum
 
 #End Region
@@ -282,6 +285,9 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Optional_Stop.ToString, False, GetType(System.Boolean), , , , , , "Determines whether selected Work Center is optional or required."))
             'Position in Time Frame
             m_DbFields.Add(New DBField(TableName, Fields.PositionInTimeFrame.ToString, True, GetType(Byte), , , , , , "Provides the current Position in Time Frame for the selected Work Flow Work Center Association."))
+            m_DbFields.Add(New DBField(TableName, Fields.NecessaryforClosure.ToString, False, GetType(System.Boolean), , , , , , "Whether the work center must be completed before the order closes."))
+            m_DbFields.Add(New DBField(TableName, Fields.SchedulingOptions.ToString, False, GetType(Byte), , , , , , "The scheduling options of the work center step."))
+            m_DbFields.Add(New DBField(TableName, Fields.SiteLocationGUID.ToString, False, GetType(System.Guid), , , , , , "The site location of the work center step."))
 
             Return m_DbFields
         End Function

@@ -36,6 +36,19 @@ Namespace Schema
             Directory_Misc_10
             Call_Appearance_Number
             Active_Or_Suspended
+            DirectoryLineDN
+            DirectoryName
+            DirectoryNumber
+            GroupNumberCalculated
+            GroupSetGUID
+            HideNumberFromCallerID
+            LineDefinitionGUID
+            PilotNumber_DirectoryNumber_GUID
+            ProvisionGUID
+            SetDevice_GUID
+            SetDirLineGUID
+            SetNumberCalculated
+            SwitchNumber
         End Enum
     End Class
 End Namespace

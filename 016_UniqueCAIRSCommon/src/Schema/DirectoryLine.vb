@@ -133,6 +133,19 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.Call_Appearance_Number.ToString, False, GetType(Byte), , DbFieldDefault.UseParentLookup, , , , ))
             ' This status is stored as a Byte, with its choices taken from the Status enum.
             m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.Active_Or_Suspended.ToString, False, GetType(Byte), , DbFieldDefault.UseParentLookup, , , , "", , New DBField.DropdownManagerClass(GetType(DTO.Table.DirectoryLine.Status))))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.DirectoryLineDN.ToString, False, GetType(String), 40, , , , , "The directory number of the line as text."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.DirectoryName.ToString, False, GetType(String), 100, , , , , "The directory name of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.DirectoryNumber.ToString, False, GetType(String), 40, , , , , "The directory number of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.GroupNumberCalculated.ToString, False, GetType(String), 40, , , , , "The group number worked out for the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.GroupSetGUID.ToString, False, GetType(Guid), , , , , , "The group set the line belongs to."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.HideNumberFromCallerID.ToString, False, GetType(Boolean), , , , , , "Whether the number is hidden from caller ID."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.LineDefinitionGUID.ToString, False, GetType(Guid), , , , , , "The line definition of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.PilotNumber_DirectoryNumber_GUID.ToString, False, GetType(Guid), , , , , , "The directory number of the pilot number of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.ProvisionGUID.ToString, False, GetType(Guid), , , , , , "The provisioning record of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.SetDevice_GUID.ToString, False, GetType(Guid), , , , , , "The set device of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.SetDirLineGUID.ToString, False, GetType(Guid), , , , , , "The set directory line record of the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.SetNumberCalculated.ToString, False, GetType(String), 40, , , , , "The set number worked out for the line."))
+            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.SwitchNumber.ToString, False, GetType(String), 40, , , , , "The number of the line in the switch."))
 
 
             Return m_DbFields

@@ -153,6 +153,30 @@ Partial Public Class DirectoryLineProperties
         m_DbFields.Add(New DBField(TableName, Fields.AST.ToString, False, GetType(System.String), 5, DbFieldDefault.KeySetup, , , , ""))
         m_DbFields.Add(New DBField(TableName, Fields.IAPG.ToString, False, GetType(System.Byte), , DbFieldDefault.KeySetup, , , , ""))
         m_DbFields.Add(New DBField(TableName, Fields.VoiceMail.ToString, False, GetType(System.String), 15, DbFieldDefault.KeySetup, , , , ""))
+        m_DbFields.Add(New DBField(TableName, Fields.CallingTechnicologyRestrictionIsActive.ToString, False, GetType(System.Boolean), , DbFieldDefault.KeySetup, , , , "Whether the calling technology restriction is active for the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.CustomTextGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The custom text of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.LanguageGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The language of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.ManualInstrumentText.ToString, False, GetType(System.String), 50, DbFieldDefault.KeySetup, , , , "The manual instrument text of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.NumberPlanListing_GUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The number plan listing of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.PIMValue.ToString, False, GetType(System.String), 50, DbFieldDefault.KeySetup, , , , "The PIM value of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.PimStringUsedFlag.ToString, False, GetType(System.Boolean), , DbFieldDefault.KeySetup, , , , "Whether the PIM string is used."))
+        m_DbFields.Add(New DBField(TableName, Fields.ProfileDigit.ToString, False, GetType(System.String), 15, DbFieldDefault.KeySetup, , , , "The profile digits of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWITCHPROPERTYCORGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The property class of restriction of the line in the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWITCHPROPERTYCOSGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The property class of service of the line in the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWITCHPUBLICCORGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The public class of restriction of the line in the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWITCHPUBLICCOSGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The public class of service of the line in the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWITCHVERIFIEDCORGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The verified class of restriction of the line in the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWITCHVERIFIEDCOSGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The verified class of service of the line in the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.TAGGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The tag of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.UnitTypeText.ToString, False, GetType(System.String), 50, DbFieldDefault.KeySetup, , , , "The unit type name of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.UnitType_GUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The unit type of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.AlertGroupGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The alert group of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.AnnouncementMessageGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The announcement message of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.DisplayName.ToString, False, GetType(System.String), 100, DbFieldDefault.KeySetup, , , , "The display name of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.DisplayPosition.ToString, False, GetType(System.Byte), , DbFieldDefault.KeySetup, , , , "The display position of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.RoutingDestination.ToString, False, GetType(System.String), 50, DbFieldDefault.KeySetup, , , , "The routing destination of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.ScheduleProfileGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The schedule profile of the line."))
+        m_DbFields.Add(New DBField(TableName, Fields.SelectedAlertGroupGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The selected alert group of the line."))
 
         Return m_DbFields
     End Function
@@ -357,6 +381,30 @@ Partial Public Class DirectoryLineProperties
         VoiceMail
         LTID
         Coverage_Path_2
+        CallingTechnicologyRestrictionIsActive
+        CustomTextGUID
+        LanguageGUID
+        ManualInstrumentText
+        NumberPlanListing_GUID
+        PIMValue
+        PimStringUsedFlag
+        ProfileDigit
+        SWITCHPROPERTYCORGUID
+        SWITCHPROPERTYCOSGUID
+        SWITCHPUBLICCORGUID
+        SWITCHPUBLICCOSGUID
+        SWITCHVERIFIEDCORGUID
+        SWITCHVERIFIEDCOSGUID
+        TAGGUID
+        UnitTypeText
+        UnitType_GUID
+        AlertGroupGUID
+        AnnouncementMessageGUID
+        DisplayName
+        DisplayPosition
+        RoutingDestination
+        ScheduleProfileGUID
+        SelectedAlertGroupGUID
     End Enum
 
 #Region "properties"

@@ -37,6 +37,12 @@ Partial Public Class EquipmentServiceAssignedItem
         Notes 
         Imported_Foreign_Currency_One_Time_Cost 
         Imported_Foreign_Currency_Recurring_Cost 
+        DateRequested
+        ENABLED
+        InventoryDate
+        IsPriced
+        LastBillingDate
+        PackageOrder
     End Enum
 
 #Region "Rename Change Management"
@@ -108,6 +114,12 @@ Partial Public Class EquipmentServiceAssignedItem
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.Notes.ToString, False, GetType(System.String), , Utilities.DbFieldDefault.NonUserVisible_NoDefault, , , , "Additional notes related to this item."))
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.Imported_Foreign_Currency_One_Time_Cost.ToString, False, GetType(System.Decimal), , Utilities.DbFieldDefault.NonUserVisible_NoDefault, , , , "Provides the Imported Foreign Currency One Time Cost."))
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.Imported_Foreign_Currency_Recurring_Cost.ToString, False, GetType(System.Decimal), , Utilities.DbFieldDefault.NonUserVisible_NoDefault, , , , "Provides the Imported Foreign Currency Recurring One Time Cost."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.DateRequested.ToString, False, GetType(Date), , , , , , "The date the item was requested."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.ENABLED.ToString, False, GetType(Boolean), , , , , , "Whether the assigned item is enabled."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.InventoryDate.ToString, False, GetType(Date), , , , , , "The inventory date of the item."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.IsPriced.ToString, False, GetType(Boolean), , , , , , "Whether the item has been priced."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.LastBillingDate.ToString, False, GetType(Date), , , , , , "The date the item was last billed."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.PackageOrder.ToString, False, GetType(Integer), , , , , , "The order of the item in its package."))
         Return m_DbFields
     End Function
 

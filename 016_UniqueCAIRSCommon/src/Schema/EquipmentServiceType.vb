@@ -161,6 +161,7 @@ Namespace Schema
             Do_Not_Track_Quantity = 0
             Restrict_by_Total_Quantity = 1
             Manage_Total_Quantity = 2
+            [Shared] = 3
         End Enum
 
         ''' <summary>

@@ -29,6 +29,7 @@ Namespace Schema
             Feature_Key_Map
             RelatedSwitchGUID
             Switch_Type
+            ACDGroup
         End Enum
 
         Public ReadOnly Property TableName() As String Implements Utilities.IClsDataDefinition.TableOrViewName
@@ -49,6 +50,7 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), 0, Utilities.DbFieldDefault.UniqueID,,,,,,,,,))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.RelatedSwitchGUID.ToString, False, GetType(System.Guid), 0, Utilities.DbFieldDefault.Required, Switch.GUIDRelationship,,, "", False,,,,))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Feature_Key_Map.ToString, True, GetType(System.String), 50, Utilities.DbFieldDefault.Required,,,, "", False,,,,))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.ACDGroup.ToString, False, GetType(System.String), 50, Utilities.DbFieldDefault.Required,,,, "ACD group of the key map (018 switch sync writes it into the set device rows)"))
 
             ' Switch_Type is stored as a Byte. The switch dropdown maps the stored number to a
             ' switch type.

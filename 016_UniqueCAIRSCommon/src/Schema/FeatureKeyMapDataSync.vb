@@ -38,6 +38,7 @@ Namespace Schema
 
             'Probably not neccessary.
             m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.Status.ToString(), False, GetType(String), 0, Utilities.DbFieldDefault.Required, , , , , False))
+            m_DbFields.Add(New Utilities.DBField(TableName, SwitchSyncCommonFields.ConfiguredSetGUID.ToString(), False, GetType(Guid)))
 
             ' The mirrored columns follow FeatureKeyMapFeatIndex's current field list.
             Dim dbModel As New FeatureKeyMapFeatIndex

@@ -28,6 +28,17 @@ Namespace Schema
             Ignore_On_Install
             Addon_Number
             SoftwareLoadGUID
+            AudioFeedback
+            FeatureChangeType
+            FeatureIndex
+            FeatureIndexGroupGUID
+            IsFree
+            KeyNumDBID
+            OpticalFeedback
+            ServiceActive
+            SwitchFeatureCodeGUID
+            SwitchFeatureCodeMapGUID
+            SwitchSoftwareFeatureGUID
         End Enum
 
 
@@ -74,6 +85,17 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Addon_Number.ToString, False, GetType(System.Byte), 0, Utilities.DbFieldDefault.DefaultValue,,,, "Tracks if feature exists on an addon.", False,,,,))
             ' The software load the mapping belongs to; the switch sync matches mappings by it.
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.SoftwareLoadGUID.ToString, False, GetType(System.Guid), 0, ,,,, "The software load of the feature key mapping.", False,,,,))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.AudioFeedback.ToString, False, GetType(Byte), , , , , , "The audio feedback of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.FeatureChangeType.ToString, False, GetType(Byte), , , , , , "The feature change type of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.FeatureIndex.ToString, False, GetType(String), 50, , , , , "The feature index of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.FeatureIndexGroupGUID.ToString, False, GetType(Guid), , , , , , "The feature index group of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.IsFree.ToString, False, GetType(Boolean), , , , , , "Whether the feature is free of charge."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.KeyNumDBID.ToString, False, GetType(Integer), , , , , , "The key number record ID."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.OpticalFeedback.ToString, False, GetType(Byte), , , , , , "The optical feedback of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.ServiceActive.ToString, False, GetType(Boolean), , , , , , "Whether the service of the key is active."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.SwitchFeatureCodeGUID.ToString, False, GetType(Guid), , , , , , "The switch feature code of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.SwitchFeatureCodeMapGUID.ToString, False, GetType(Guid), , , , , , "The switch feature code map of the key."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.SwitchSoftwareFeatureGUID.ToString, False, GetType(Guid), , , , , , "The switch software feature of the key."))
 
             Return m_DbFields
         End Function

@@ -35,6 +35,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString, True, GetType(System.Byte),, DbFieldDefault.Zero, Nothing,, DBField.SqlAggregateType.None,,, New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString, True, GetType(System.Byte),,, Nothing,, DBField.SqlAggregateType.None,,, New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString, False, GetType(System.String)))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.ConfiguredSetGUID.ToString, False, GetType(System.Guid)))
             Dim newObj As New SwitchHuntGroupMember
             For Each fld In newObj.DBFields
                 Dim fieldName As String = fld.NameInView

@@ -12,6 +12,7 @@ Namespace Schema
       Intercom_Name
       Description
       SwitchGUID
+      IntercomGroupID
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -35,6 +36,7 @@ Namespace Schema
       ' The name may be up to 50 characters and must be unique within a switch.
       m_DbFields.Add(New DBField(TableName, Fields.Intercom_Name.ToString, True, GetType(String), 50, , , , , "Provides the Group Name for the selected Intercom Group."))
       m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), , , , , , "Provides a Description for the selected Intercom Group."))
+      m_DbFields.Add(New DBField(TableName, Fields.IntercomGroupID.ToString, False, GetType(String), 50, , , , , "Group ID of the intercom group in the switch (018 switch sync builds the intercom string from it)."))
       Return m_DbFields
     End Function
 

@@ -47,6 +47,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), p_fieldDescription:=""))
             ' The address is optional, up to 200 characters.
             m_DbFields.Add(New DBField(TableName, Fields.Intercom_Address.ToString, False, GetType(String), 200, p_fieldDescription:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.PortIntercomID.ToString, False, GetType(Byte), p_fieldDescription:="Intercom ID of the member port (018 switch sync appends it to the intercom string)"))
             Return m_DbFields
 
         End Function
@@ -87,6 +88,7 @@ Namespace Schema
             IntercomGroupGUID
             SetButtonGUID
             Intercom_Address
+            PortIntercomID
         End Enum
 #End Region
 

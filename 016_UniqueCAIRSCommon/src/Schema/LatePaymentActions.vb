@@ -18,6 +18,10 @@ Namespace Schema
       Notice_Sent_To_Subscriber
       Notice_Sent_To_Commanding_Officer
       Work_Order_Generated
+      AssignAccount
+      Resolve
+      SetAccountInactive
+      WageGarnishment
     End Enum
 
     ''' <summary>
@@ -66,6 +70,10 @@ Namespace Schema
       Account_Status ' Defines the account status along with ExcludeSelectedStatus.
       Exclude_Selected_Status ' When true, the account status represented by AccountStatus is excluded.  When false, the account status represented by AccountStatu is included.
       Description ' A description of this action
+      AssociateOrCreateIRLogGUID
+      LatePaymentEMailNoticeCommandingOfficer
+      LatePaymentEMailNoticeSubscriber
+      WorkOrderTemplateUsedToCreateJob
     End Enum
     Public Const TblName As String = "LatePaymentActions"
 
@@ -111,6 +119,10 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.Account_Status.ToString, True, GetType(Byte), , DbFieldDefault.Zero, , , , "Determines the account status that should be acted upon or excluded by this action.  Used in conjunction with the " & Fields.Exclude_Selected_Status.ToString & " field.", , New DBField.DropdownManagerClass(GetType(AccountStatus))))
       m_DbFields.Add(New DBField(TableName, Fields.Exclude_Selected_Status.ToString, True, GetType(Boolean), , DbFieldDefault.Zero, , , , "If true, then the accounts that match the status set in the " & Fields.Account_Status.ToString & " field will be excluded instead of being included."))
       m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), , , , , , "This is the description for this action.  This description will be transferred to a work order if one is generated."))
+      m_DbFields.Add(New DBField(TableName, Fields.AssociateOrCreateIRLogGUID.ToString, False, GetType(Guid), , , , , , "The IR log to associate or create for the action."))
+      m_DbFields.Add(New DBField(TableName, Fields.LatePaymentEMailNoticeCommandingOfficer.ToString, False, GetType(Guid), , , , , , "The e-mail notice sent to the commanding officer."))
+      m_DbFields.Add(New DBField(TableName, Fields.LatePaymentEMailNoticeSubscriber.ToString, False, GetType(Guid), , , , , , "The e-mail notice sent to the subscriber."))
+      m_DbFields.Add(New DBField(TableName, Fields.WorkOrderTemplateUsedToCreateJob.ToString, False, GetType(Guid), , , , , , "The order template used to create the job."))
 
       Return m_DbFields
 

@@ -13,6 +13,8 @@ Namespace Schema
             DID = Global.Unique.DTO.Table.NumberPlanListing.NumberType.DID
             NonDID = Global.Unique.DTO.Table.NumberPlanListing.NumberType.NonDID
             Reserved = Global.Unique.DTO.Table.NumberPlanListing.NumberType.Reserved
+            ' The main number of a set (018 SwitchSync marks a reserved number so); not in the DTO enum: the next free value.
+            MainNumber = 3
         End Enum
     End Class
 End Namespace

@@ -59,6 +59,10 @@ Namespace Schema
             Number_Type
             SwitchGUID
             Date_Last_Deleted
+            CAIR_Flag
+            CS2100_Assoc_Data
+            LineAccessClassIndex
+            NumberPlanAssignGUID
         End Enum
 
         '----------------------------------------------------------------------------------
@@ -76,6 +80,10 @@ Namespace Schema
                                         Switch.SwitchGUIDRelationship(),,,
                                          "Identifies the Switch for the selected Dial Plan Number."))
             m_DbFields.Add(New DBField(TableName, Fields.Date_Last_Deleted.ToString(), False, GetType(DateTime),,,,,, "The date that a number was last deleted and removed from use."))
+            m_DbFields.Add(New DBField(TableName, Fields.CAIR_Flag.ToString, False, GetType(String), 10, , , , , "The CAIRS flag of the number."))
+            m_DbFields.Add(New DBField(TableName, Fields.CS2100_Assoc_Data.ToString, False, GetType(String), 255, , , , , "The CS2100 association data of the number."))
+            m_DbFields.Add(New DBField(TableName, Fields.LineAccessClassIndex.ToString, False, GetType(String), 20, , , , , "The line access class index of the number."))
+            m_DbFields.Add(New DBField(TableName, Fields.NumberPlanAssignGUID.ToString, False, GetType(Guid), , , , , , "The number plan assignment of the number."))
 
             Return m_DbFields
 

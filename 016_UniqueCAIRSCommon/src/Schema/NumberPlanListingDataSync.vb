@@ -48,6 +48,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Processing_State.ToString(), True, GetType(Byte), , DbFieldDefault.DefaultValue, , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SyncRecordProcessingState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Record_State.ToString(), True, GetType(Byte), , DbFieldDefault.NotSpecified, , , , , , New DBField.DropdownManagerClass(GetType(DTO.Table.SwitchSyncProject.SwitchSyncRecordState))))
             m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.Status.ToString(), False, GetType(String)))
+            m_DbFields.Add(New DBField(TableName, SwitchSyncCommonFields.ConfiguredSetGUID.ToString(), False, GetType(Guid)))
 
             ' Built from a new NumberPlanListing instance, so the staging columns always follow
             ' that class's current field list and order.

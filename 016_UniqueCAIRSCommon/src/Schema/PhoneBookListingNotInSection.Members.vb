@@ -6,7 +6,7 @@
 Namespace Schema
     Partial Class View
         Partial Class PhoneBookListingNotInSection
-            Public Const ViewNameShared As String = "PhoneBookListingCompact"
+            Public Const ViewNameShared As String = "PhoneBookListingNotInSection"
         End Class
     End Class
 End Namespace

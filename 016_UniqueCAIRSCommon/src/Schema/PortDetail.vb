@@ -24,6 +24,18 @@ Partial Public Class PortDetail
         Channel
         Notes
         IsLocked
+        AssociatedPrimaryDN
+        Continuity
+        DisplayPortNumber
+        InventoryItem
+        ModulePortDescription
+        OverridePortDefault
+        PortCID
+        Port_Designation_Type
+        ServiceType
+        ShelfDescription
+        StartTypeString
+        SyncTableName
     End Enum
 
     Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
@@ -70,6 +82,18 @@ Partial Public Class PortDetail
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Channel.ToString, False, GetType(System.String), 2, DbFieldDefault.DefaultField, , , , "Used track multiple channels of same Port."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Notes.ToString, False, GetType(System.String), 150, DbFieldDefault.DefaultField))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.IsLocked.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.DefaultField, , , , "If set, the switch sync keeps the port as it is."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.AssociatedPrimaryDN.ToString, False, GetType(String), 40, , , , , "The primary directory number associated with the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Continuity.ToString, False, GetType(Boolean), , , , , , "Whether the port has continuity."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.DisplayPortNumber.ToString, False, GetType(String), 40, , , , , "The port number as displayed."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.InventoryItem.ToString, False, GetType(String), 50, , , , , "The inventory item of the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.ModulePortDescription.ToString, False, GetType(String), 100, , , , , "The module description of the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.OverridePortDefault.ToString, False, GetType(Boolean), , , , , , "Whether the start type of the port overrides the default."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.PortCID.ToString, False, GetType(String), 40, , , , , "The circuit ID of the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Port_Designation_Type.ToString, False, GetType(String), 40, , , , , "The designation type of the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.ServiceType.ToString, False, GetType(String), 50, , , , , "The service type of the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.ShelfDescription.ToString, False, GetType(String), 100, , , , , "The shelf description of the port."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.StartTypeString.ToString, False, GetType(String), 40, , , , , "The start type of the port as text."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.SyncTableName.ToString, False, GetType(String), 100, , , , , "The sync table the port row came from."))
         Return m_DbFields
     End Function
 

@@ -30,8 +30,8 @@ Namespace Schema
             Ret.ActionClass.Add("WorkOrder")
             ' The created record and the process run are related here only as meta data.
             ' CreateForeignKeyConstraints declares no database foreign key for either column.
-            Ret.CustomRelationshipList.Add(Unique.Meta.DBSchema.ForeignKeyDefinition.NewSingle(TableName, Fn(Fields.CreatedRecordGUID), "WorkOrderMain", WorkOrderMain.Fields.GUID.ToString))
-            Ret.CustomRelationshipList.Add(Unique.Meta.DBSchema.ForeignKeyDefinition.NewSingle(TableName, Fn(Fields.PreventiveMaintenanceJobProcessMainGUID), "PreventiveMaintenanceJobProcessMain", PreventiveMaintenanceJobProcessMain.Fields.GUID.ToString))
+            Ret.CustomRelationshipList.Add(Unique.Meta.DBSchema.ForeignKeyDefinition.NewSingle(TableName, Fn(Fields.CreatedRecordGUID), New WorkOrderMain().TableName, WorkOrderMain.Fields.GUID.ToString))
+            Ret.CustomRelationshipList.Add(Unique.Meta.DBSchema.ForeignKeyDefinition.NewSingle(TableName, Fn(Fields.PreventiveMaintenanceJobProcessMainGUID), New PreventiveMaintenanceJobProcessMain().TableName, PreventiveMaintenanceJobProcessMain.Fields.GUID.ToString))
             ' The stored name or number is the display field, so a row still shows something
             ' readable once the created record is archived or deleted.
             Ret.PrimaryDisplayFieldList.Add(Fn(Fields.Created_Record_Name_or_Number))

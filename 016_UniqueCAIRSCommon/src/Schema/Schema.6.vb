@@ -39,6 +39,10 @@ Namespace Schema
 				m_DbFields.Add(New DBField(setButtonTable.TableName, setButtonTable.Fn(SetButton.Fields.Button_Number), View.IntercomGroupsBySet.Fields.Button_Number.ToString, GetType(Byte)))
 				m_DbFields.Add(New DBField(intGroup.TableName, intGroup.Fn(IntercomGroup.Fields.Intercom_Name), View.IntercomGroupsBySet.Fields.Intercom_Name.ToString, GetType(String)))
 				m_DbFields.Add(New DBField(intGroupMember.TableName, intGroupMember.Fn(IntercomGroupMember.Fields.Intercom_Address), View.IntercomGroupsBySet.Fields.Intercom_Address.ToString, GetType(String)))
+				' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+				m_DbFields.Add(New DBField(String.Empty, "NULL", View.IntercomGroupsBySet.Fields.Branch.ToString, GetType(String)))
+				m_DbFields.Add(New DBField(String.Empty, "NULL", View.IntercomGroupsBySet.Fields.Src.ToString, GetType(String)))
+				m_DbFields.Add(New DBField(String.Empty, "NULL", View.IntercomGroupsBySet.Fields.Page.ToString, GetType(String)))
 				Return m_DbFields
 			End Function
 

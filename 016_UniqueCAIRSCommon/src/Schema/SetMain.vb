@@ -176,6 +176,12 @@ Partial Public Class SetMain
         m_DbFields.Add(New DBField(TableName, Fields.Coverage_Path_2.ToString(), False, GetType(String), 50))
 
         m_DbFields.Add(New DBField(TableName, Fields.EmergencyResponseLocationGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeyToList, BuildingEmergencyResponseLocation.GUIDRelationship, , , "Reference to the Emergency Response Location related to this set."))
+        ' The flexibly sequenced WOPR the set's scripts go through (empty: none); the client sends through it only when the switch uses WOPR.
+        m_DbFields.Add(New DBField(TableName, Fields.FlexiblySequencedWOPR.ToString, False, GetType(System.Guid), p_fieldDescription:="Flexibly sequenced WOPR of the set."))
+        m_DbFields.Add(New DBField(TableName, Fields.LineGroupGUID.ToString, False, GetType(Guid), , , , , , "The line group of the set."))
+        m_DbFields.Add(New DBField(TableName, Fields.PagingGroupGUID.ToString, False, GetType(Guid), , , , , , "The paging group of the set."))
+        m_DbFields.Add(New DBField(TableName, Fields.PortGUIDActive.ToString, False, GetType(Guid), , , , , , "The active port of the set."))
+        m_DbFields.Add(New DBField(TableName, Fields.VoiceMailPilotNumber.ToString, False, GetType(String), 40, , , , , "The voice mail pilot number of the set."))
 
         Return m_DbFields
     End Function
@@ -1252,6 +1258,11 @@ Partial Public Class SetMain
         Set_Type_GUID
         Site_GUID
         Switch_GUID
+        FlexiblySequencedWOPR
+        LineGroupGUID
+        PagingGroupGUID
+        PortGUIDActive
+        VoiceMailPilotNumber
     End Enum
 End Class
 

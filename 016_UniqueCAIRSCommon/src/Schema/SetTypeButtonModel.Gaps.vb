@@ -27,6 +27,13 @@ Namespace Global.Unique.Framework.Switches.Model
         Public ReadOnly Property Caption As String
         Public ReadOnly Property VirtualAllowed As Boolean
 
+        ''' <summary>The key of the ribbon tool that stands for this button type ("SetTypeButton." and the type's name), unique per type.</summary>
+        Public ReadOnly Property ToolKey As String
+            Get
+                Return "SetTypeButton." & ButtonType.ToString()
+            End Get
+        End Property
+
         ''' <summary>Every button type, in the order of their codes.</summary>
         Public Shared ReadOnly Property List As IReadOnlyList(Of SetTypeButtonModel)
             Get

@@ -230,6 +230,20 @@ Partial Public Class SetType
         AnalogEquipmentLine = 5
         AnalogSIP = 6
         SIP = 7
+        IsLRU = 8
+        IsPort = 9
+        IsService = 10
+        IsTrunkGroup = 11
+        IsUndefined = 12
+        ' Set categories the switch sync (018 ConfiguredSetDataSyncCommon, ComparisonConfiguredSet) compares Set_Category with; no stored value shown anywhere: the next free values.
+        Lite = 13
+        Standard = 14
+        ITR1 = 15
+        ITR2 = 16
+        Main = 17
+        DSC = 18
+        OffHook = 19
+        Slottable = 20
     End Enum
 
     ''' <summary>

@@ -93,6 +93,8 @@ Namespace Schema
             NetworkServiceId
             OrgName
             AccountNumber
+            ServiceAgreementGUID
+            ServiceCodeGUID
         End Enum
 
         Private m_DbFields As DBFieldCollection
@@ -206,6 +208,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_4.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
 
             m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_5.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
+            m_DbFields.Add(New DBField(TableName, Fields.ServiceAgreementGUID.ToString, False, GetType(Guid), , , , , , "The service agreement of the subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.ServiceCodeGUID.ToString, False, GetType(Guid), , , , , , "The service code of the subscriber."))
 
             Return m_DbFields
 

@@ -77,6 +77,11 @@ Namespace Schema
             User_Name
             Password
             SwitchLoginPrompt
+            CallManagerType
+            MarketSoftwareGUID
+            ModelType
+            SoftwareBase_GUID
+            SwitchTechnologyType
         End Enum
 
         Private Function GetFields() As DBFieldCollection
@@ -145,6 +150,11 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Switch_Misc_Date_3.ToString, False, GetType(DateTime), 0, , , , , "Additional field for miscellaneous date information related to the switch record."))
             m_DbFields.Add(New DBField(TableName, Fields.Switch_Misc_Date_4.ToString, False, GetType(DateTime), 0, , , , , "Additional field for miscellaneous date information related to the switch record."))
             m_DbFields.Add(New DBField(TableName, Fields.Switch_Misc_Date_5.ToString, False, GetType(DateTime), 0, , , , , "Additional field for miscellaneous date information related to the switch record."))
+            m_DbFields.Add(New DBField(TableName, Fields.CallManagerType.ToString, False, GetType(Byte), , , , , , "The call manager type of the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.MarketSoftwareGUID.ToString, False, GetType(Guid), , , , , , "The market software of the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.ModelType.ToString, False, GetType(Byte), , , , , , "The model type of the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SoftwareBase_GUID.ToString, False, GetType(Guid), , , , , , "The software base of the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchTechnologyType.ToString, False, GetType(Byte), , , , , , "The technology type of the switch."))
             Return m_DbFields
         End Function
 

@@ -142,6 +142,17 @@ Partial Public Class SwitchFeatureCode
         result.Add(New Utility.ChangeSchemaItem("Category", Fn(Fields.Feature_Category), New DateTime(2009, 7, 30)))
         Return result
     End Function
+    ''' <summary>Where a feature code came from (FeatureCodeSourceID); no stored value shown anywhere, so numbered from 0.</summary>
+    Public Enum FeatureCodeSource As Byte
+        Manufac = 0
+    End Enum
+
+    ''' <summary>Whether a feature code is controlled (IsControlledFeature); NotControlled is False.</summary>
+    Public Enum IsControlled
+        NotControlled = 0
+        Controlled = 1
+    End Enum
+
     Public Enum Fields
         Manufacturer_Feature_Name
         Feature_GUID

@@ -40,6 +40,8 @@ Namespace Schema
             ' SwitchDirectoryLineDropDownManager.
             tmpLine.DropdownManager = New SwitchHuntGroupMemberHiPath.SwitchDirectoryLineDropDownManager
             m_DbFields.Add(tmpLine)
+            m_DbFields.Add(New DBField(TableName, Fields.HuntGroupMemberPosition.ToString, False, GetType(Byte),,,,, DBField.SqlAggregateType.None, "Position of the member in its hunt group (018 HiPath sync keys members by it)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DirectoryNumber.ToString, False, GetType(String), 40,,,, DBField.SqlAggregateType.None, "Directory number of the member as the switch reports it (018 HiPath sync)."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -100,6 +102,8 @@ Namespace Schema
             GUID
             SwitchHuntGroupGUID
             DirectoryLineGUID
+            HuntGroupMemberPosition
+            DirectoryNumber
 
         End Enum
         ''' <summary>

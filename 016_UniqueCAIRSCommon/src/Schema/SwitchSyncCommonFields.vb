@@ -9,5 +9,7 @@ Public Enum SwitchSyncCommonFields
     Processing_State
     Record_State
     Status
+    ' The configured set a sync row belongs to (018 ConfiguredSetDataSyncCommon ties and deletes rows by it).
+    ConfiguredSetGUID
 End Enum
 End Namespace

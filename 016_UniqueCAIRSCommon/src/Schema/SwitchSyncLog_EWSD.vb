@@ -60,6 +60,7 @@ Namespace Schema
             m_DBFields.Add(New DBField(Me.TableName, Fields.RecordsOutofSync.ToString, required:=False, p_dataType:=GetType(Integer), p_fieldDescription:="Tally of Out of Sync records for the respective Data Syncs"))
             m_DBFields.Add(New DBField(Me.TableName, Fields.SyncProjectGUID.ToString, required:=False, p_dataType:=GetType(Guid), p_fieldDescription:="The data sync project this log member is related to"))
             m_DBFields.Add(New DBField(Me.TableName, Fields.Sync_Parameters.ToString, required:=False, p_dataType:=GetType(String), p_fieldDescription:="Optional parameter sent to Switch."))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.KeepDays.ToString, False, GetType(Integer), , , , , , "The number of days the log row is kept."))
             Return m_DBFields
         End Function
 
@@ -107,6 +108,7 @@ Namespace Schema
             RecordsOutofSync = 9
             SyncProjectGUID = 10
             Sync_Parameters = 11
+            KeepDays
         End Enum
 
 

@@ -44,6 +44,18 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Feature_Name.ToString, True, GetType(String), 50, DbFieldDefault.MagicDefault, p_fieldDescription:="Name of the Feature we are assigning to the Feature Key Map "))
             m_DbFields.Add(New DBField(TableName, Fields.Activator.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field indicates if the Feature is an activator"))
             m_DbFields.Add(New DBField(TableName, Fields.Indicator.ToString, False, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="This field indicates if the Feature is an indicator"))
+            m_DbFields.Add(New DBField(TableName, Fields.Imported.ToString, False, GetType(Boolean), , , , , , "Whether the row was imported from the switch report."))
+            m_DbFields.Add(New DBField(TableName, Fields.KeyPressed.ToString, False, GetType(String), 20, , , , , "The key pressed for the feature."))
+            m_DbFields.Add(New DBField(TableName, Fields.OutOfSync.ToString, False, GetType(Boolean), , , , , , "Whether the row is out of sync with CAIRS."))
+            m_DbFields.Add(New DBField(TableName, Fields.ServiceActive.ToString, False, GetType(Boolean), , , , , , "Whether the service of the key is active."))
+            m_DbFields.Add(New DBField(TableName, Fields.Sitename.ToString, False, GetType(String), 100, , , , , "The site name of the row."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchFeatureDTID.ToString, False, GetType(String), 50, , , , , "The feature ID of the row in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchFeatureTypeID.ToString, False, GetType(String), 50, , , , , "The feature type ID of the row in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchName.ToString, False, GetType(String), 100, , , , , "The switch name of the row."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchSyncGUID.ToString, False, GetType(Guid), , , , , , "The switch sync run the row belongs to."))
+            m_DbFields.Add(New DBField(TableName, Fields.UsedForReporting.ToString, False, GetType(Boolean), , , , , , "Whether the row is used for reporting."))
+            m_DbFields.Add(New DBField(TableName, Fields.isFreeOfCharge.ToString, False, GetType(Boolean), , , , , , "Whether the feature is free of charge."))
+            m_DbFields.Add(New DBField(TableName, Fields.isProcessed.ToString, False, GetType(Boolean), , , , , , "Whether the row has been processed."))
 
             Return m_DbFields
         End Function
@@ -89,6 +101,18 @@ Namespace Schema
             Feature_Name
             Activator
             Indicator
+            Imported
+            KeyPressed
+            OutOfSync
+            ServiceActive
+            Sitename
+            SwitchFeatureDTID
+            SwitchFeatureTypeID
+            SwitchName
+            SwitchSyncGUID
+            UsedForReporting
+            isFreeOfCharge
+            isProcessed
         End Enum
 
         ''' <summary>
@@ -184,6 +208,9 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.IncomingPassword.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Incoming password of the Hunt Group."))
             m_DbFields.Add(New DBField(TableName, Fields.OrgName.ToString, False, GetType(String), 100, DbFieldDefault.MagicDefault, p_fieldDescription:="Organization name of the Hunt Group."))
             m_DbFields.Add(New DBField(TableName, Fields.OrgNum.ToString, False, GetType(String), 40, DbFieldDefault.MagicDefault, p_fieldDescription:="Organization number of the Hunt Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.Site_Name.ToString, False, GetType(String), 100, , , , , "The site name of the row."))
+            m_DbFields.Add(New DBField(TableName, Fields.Switch_Name.ToString, False, GetType(String), 100, , , , , "The switch name of the row."))
+            m_DbFields.Add(New DBField(TableName, Fields.UsedForReporting.ToString, False, GetType(Boolean), , , , , , "Whether the row is used for reporting."))
 
 
             Return m_DbFields
@@ -250,6 +277,9 @@ Namespace Schema
             IncomingPassword
             OrgName
             OrgNum
+            Site_Name
+            Switch_Name
+            UsedForReporting
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
@@ -314,6 +344,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Card_Name.ToString, True, GetType(String), 50, DbFieldDefault.MagicDefault, p_fieldDescription:="This is the name of the card powering this PORT in the switch"))
             ' The start option the switch reports for the port (a PortDetail.StartOption value).
             m_DbFields.Add(New DBField(TableName, Fields.NewPortStart.ToString, False, GetType(Byte), p_fieldDefaultValue:=DbFieldDefault.MagicDefault, p_fieldDescription:="The start option of this PORT in the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.Exclude.ToString, False, GetType(Boolean), p_fieldDescription:="Records flagged Exclude are left out of the sync list but remain in the table."))
+            m_DbFields.Add(New DBField(TableName, Fields.SyncTableName.ToString, False, GetType(String), 50, p_fieldDescription:="Name of the sync table the port details of this record are looked up by."))
 
             Return m_DbFields
         End Function
@@ -355,6 +387,8 @@ Namespace Schema
             Card_Type
             Card_Name
             NewPortStart
+            Exclude
+            SyncTableName
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

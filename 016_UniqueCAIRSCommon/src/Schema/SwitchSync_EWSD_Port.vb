@@ -47,6 +47,9 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Card_Name.ToString, True, GetType(String), 50, DbFieldDefault.NowCreate, p_fieldDescription:="This is the name of the card powering this PORT in the switch"))
             ' This column alone uses DbFieldDefault.NotSpecified instead of NowCreate.
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Multi_Mode_Service_Type.ToString, True, GetType(Byte), Nothing, DbFieldDefault.NotSpecified, p_fieldDescription:="If the card type is a multi-mode type, then this option can be used to limit the usage to analog or digital.", p_dropdownClass:=PortDetail.DropdownManagerForMultiModeServiceType()))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.InDumpFile.ToString, False, GetType(Boolean), , , , , , "Whether the port is in the switch dump file."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.StartType.ToString, False, GetType(String), 40, , , , , "The start type of the port."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.UsedForReporting.ToString, False, GetType(Boolean), , , , , , "Whether the row is used for reporting."))
 
             Return m_DbFields
         End Function
@@ -119,6 +122,9 @@ Namespace Schema
             Notes
             DataSame
 
+            InDumpFile
+            StartType
+            UsedForReporting
         End Enum
 
     End Class

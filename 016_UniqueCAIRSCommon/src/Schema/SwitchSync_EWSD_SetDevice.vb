@@ -73,6 +73,44 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Set_Manufacturer.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="This field holds the Set Manufacturer value for the Set Type that this Set Device belongs to"))
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Status.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="Status marker, determines how to deal with record during import."))
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Notes.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="Tracks reasons why data is out of sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Action.ToString, False, GetType(String), 10, DbFieldDefault.NowCreate, p_fieldDescription:="The switch action code of this row (MS marks a modify-set row)."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.ButtonGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The CAIRS set button this switch row was matched to."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Card_Type.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The card type of the port the set device is on."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.DataStatus.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The import data status of this row (a DataSync.SwitchDataStatus value)."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.DataSyncStatus.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The sync status of this row (a DataSync.SwitchDataStatus value)."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.DeviceName.ToString, False, GetType(String), 50, DbFieldDefault.NowCreate, p_fieldDescription:="The device name of the set in the switch."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.DirectoryNumberGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The CAIRS directory number matched to this row."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.ErrorInLink.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The message of an error found while linking this row to CAIRS records."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Error_Desc_.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The error description reported for this row."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.KF.ToString, False, GetType(String), 50, DbFieldDefault.NowCreate, p_fieldDescription:="The key feature of this row in the switch report."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncButtonIndex.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The button number of the set at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncDevGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The set device GUID at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncParentButtonIndex.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The parent button number at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncPortGuid.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The port GUID at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncSupressProtection.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="Whether protection was suppressed at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncSwitchButtonGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The switch button GUID at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncSwitchPhysicalTerminationPoint.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The physical termination point at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncSwitchSetGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The switch set GUID at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncSwitchTC.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The translation code at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.LastSyncSwitchTerminationCheckout.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The termination checkout at the last sync."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.MDFData.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The main distribution frame data of the set in the switch report."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.MpNode.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The MP node of the set in the switch report."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Number_Of_Side.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The number of sides of the set device."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.ParentButtonGUID.ToString, False, GetType(Guid), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The parent button of this row."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Port_Shelf.ToString, False, GetType(String), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The shelf of the port in the switch report."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.RemoteDirectoryNumber.ToString, False, GetType(String), 40, DbFieldDefault.NowCreate, p_fieldDescription:="The remote directory number of the set."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Sent.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="Whether this row has been sent to the switch."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Seq_Nbr.ToString, False, GetType(Integer), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The sequence number of the row in the switch report."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.SetType_int.ToString, False, GetType(Byte), Nothing, DbFieldDefault.NowCreate, p_fieldDescription:="The set type of the row as reported by the switch."))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Floor_GUID.ToString, False, GetType(Guid), , , , , , "Floor of the CAIRS set device on the compared port (EWSD set device comparison)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Floor_GUID_Difference.ToString, False, GetType(Guid), , , , , , "Floor value kept when the two sides differ (EWSD set device comparison)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.OFCV.ToString, False, GetType(Guid), , , , , , "OFCV of the compared row"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Port_Type.ToString, False, GetType(Guid), , , , , , "Port type of the compared row"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.MAC_GUID.ToString, False, GetType(Guid), , , , , , "MAC of the compared row"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.MAC_GUID_Difference.ToString, False, GetType(Guid), , , , , , "MAC value kept when the two sides differ"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Record_Channel_Options.ToString, False, GetType(Byte), , , , , , "Channel options of the compared row"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.FromCairs.ToString, False, GetType(Boolean), , , , , , "True when the row was built from the CAIRS side, False when from the switch dump"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Equipped.ToString, False, GetType(Boolean), , , , , , "True when the port card type counts as equipped"))
 
             Return m_DbFields
         End Function
@@ -199,6 +237,44 @@ Namespace Schema
             Status 'Status marker, determines how to deal with record during import.
             Notes
             DataSame
+            Action
+            ButtonGUID
+            Card_Type
+            DataStatus
+            DataSyncStatus
+            DeviceName
+            DirectoryNumberGUID
+            ErrorInLink
+            Error_Desc_
+            KF
+            LastSyncButtonIndex
+            LastSyncDevGUID
+            LastSyncParentButtonIndex
+            LastSyncPortGuid
+            LastSyncSupressProtection
+            LastSyncSwitchButtonGUID
+            LastSyncSwitchPhysicalTerminationPoint
+            LastSyncSwitchSetGUID
+            LastSyncSwitchTC
+            LastSyncSwitchTerminationCheckout
+            MDFData
+            MpNode
+            Number_Of_Side
+            ParentButtonGUID
+            Port_Shelf
+            RemoteDirectoryNumber
+            Sent
+            Seq_Nbr
+            SetType_int
+            Floor_GUID
+            Floor_GUID_Difference
+            OFCV
+            Port_Type
+            MAC_GUID
+            MAC_GUID_Difference
+            Record_Channel_Options
+            FromCairs
+            Equipped
         End Enum
 
     End Class

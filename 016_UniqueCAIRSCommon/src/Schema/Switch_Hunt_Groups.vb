@@ -18,6 +18,13 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         Description
         CXGroup
         Ring_Type
+        DirectoryLineGUID
+        DirectoryUidGUID
+        HuntGroupNumber
+        Imported
+        InSync
+        PilotDirHuntGroupMemberGUID
+        PrimaryDirectoryLineGUID
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -56,6 +63,13 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         m_DbFields.Add(New DBField(TableName, Fields.CXGroup.ToString, False, GetType(String), 15, DbFieldDefault.Blank, p_fieldDescription:="Provides information regarding the CX Group."))
 
         m_DbFields.Add(New DBField(TableName, Fields.Ring_Type.ToString, False, GetType(String), 35, DbFieldDefault.Blank, p_fieldDescription:="Provides information regarding the Ring Type."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryLineGUID.ToString, False, GetType(Guid), , , , , , "The directory line of the hunt group."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryUidGUID.ToString, False, GetType(Guid), , , , , , "The directory UID of the hunt group."))
+        m_DbFields.Add(New DBField(TableName, Fields.HuntGroupNumber.ToString, False, GetType(String), 40, , , , , "The number of the hunt group."))
+        m_DbFields.Add(New DBField(TableName, Fields.Imported.ToString, False, GetType(Boolean), , , , , , "Whether the hunt group was imported from the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.InSync.ToString, False, GetType(Boolean), , , , , , "Whether the hunt group is in sync with the switch."))
+        m_DbFields.Add(New DBField(TableName, Fields.PilotDirHuntGroupMemberGUID.ToString, False, GetType(Guid), , , , , , "The pilot member of the hunt group."))
+        m_DbFields.Add(New DBField(TableName, Fields.PrimaryDirectoryLineGUID.ToString, False, GetType(Guid), , , , , , "The primary directory line of the hunt group."))
 
         Return m_DbFields
     End Function
@@ -145,6 +159,8 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         DirectoryHuntGroupGUID
         Member
         Position
+        DirectoryLineGUID
+        DirectoryUIDGUID
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -178,6 +194,8 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         m_DbFields.Add(New DBField(TableName, Fields.Member.ToString, True, GetType(Guid), , DbFieldDefault.Blank, p_fieldDescription:="Identifies the Member for the selected Hunt Group Member."))
 
         m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Integer), , DbFieldDefault.Blank, p_fieldDescription:="Provides the Position of the selected Hunt Group Member."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryLineGUID.ToString, False, GetType(Guid), , , , , , "The directory line of the member."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryUIDGUID.ToString, False, GetType(Guid), , , , , , "The directory UID of the member."))
         Return m_DbFields
     End Function
 

@@ -40,6 +40,10 @@ Namespace Schema
 			Wire_Gauge
 			Home_Termination
 			Terminal_Connection_Description
+			TerminalInAllCable
+			TerminalInPositionNumber
+			TerminalOutCableId
+			TerminalOutPositionNumber
 		End Enum
 
 
@@ -59,6 +63,10 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.Wire_Gauge.ToString, False, GetType(String), 5, DbFieldDefault.Blank, , , , "Provides the Wire Gauge."))
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.Home_Termination.ToString, False, GetType(String), 50, DbFieldDefault.Blank, , , , "Provides the Home Termination."))
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.Terminal_Connection_Description.ToString, False, GetType(String), 50, DbFieldDefault.Blank, , , , "Provides additional information about the connection as it relates to this terminal."))
+            m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalInAllCable.ToString, False, GetType(String), 50, , , , , "The incoming cable of the terminal."))
+            m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalInPositionNumber.ToString, False, GetType(Integer), , , , , , "The incoming position number of the terminal."))
+            m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalOutCableId.ToString, False, GetType(String), 50, , , , , "The outgoing cable of the terminal."))
+            m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalOutPositionNumber.ToString, False, GetType(Integer), , , , , , "The outgoing position number of the terminal."))
 
 
 			Return m_DbFields

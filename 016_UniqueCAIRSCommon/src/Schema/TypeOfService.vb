@@ -49,6 +49,8 @@ Partial Public Class TypeOfService
         ''' </summary>
         <ShowInGridView(, , ), DropdownManager(GetType(EnumDropdownManagerClass(Of ImportChargeTypeOverride)))>
         Import_Charge_Type_Override
+        Reimbursable
+        UCE_CallTypesID
     End Enum
     ''' <summary>
     ''' Stored as Byte in Import_Charge_Type_Override: Not_Set = 0, One_Time = 1, Recurring = 2.
@@ -97,6 +99,8 @@ Partial Public Class TypeOfService
         m_DbFields.Add(New DBField(TableName, Fields.Mission_Funded.ToString, True, GetType(Boolean), , DbFieldDefault.True, , , , "If this type of service is mission funded, and the account is a mission funded account, then the account will not be charged for this type of service."))
         ' Optional; the enum dropdown offers Not_Set, One_Time and Recurring.
         m_DbFields.Add(New DBField(TableName, Fields.Import_Charge_Type_Override.ToString, False, GetType(Byte), , , , , , "If items under a type of service should always be imported as either one-time or recurring charges, then this option forces that charge to import as that charge type in Vendor Invoice media imports.", , (New DBField.EnumDropdownManagerClass(Of ImportChargeTypeOverride)())))
+        m_DbFields.Add(New DBField(TableName, Fields.Reimbursable.ToString, False, GetType(Boolean), , , , , , "Whether the type of service is reimbursable."))
+        m_DbFields.Add(New DBField(TableName, Fields.UCE_CallTypesID.ToString, False, GetType(Guid), , , , , , "The call type of the type of service."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields

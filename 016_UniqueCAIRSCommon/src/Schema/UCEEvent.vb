@@ -14,6 +14,10 @@ Partial Public Class UCEEvent
         Message_Date_Time
         Acknowledged
         Acknowledged_By
+        NotificationError
+        NotificationSent
+        UCEStateGUID
+        eventLevel
     End Enum
 
     ''' <summary>
@@ -50,6 +54,10 @@ Partial Public Class UCEEvent
             .Add(New DBField(TableName, Fields.Message_Date_Time.ToString, False, GetType(DateTime), , Unique.Utilities.DbFieldDefault.Required))
             .Add(New DBField(TableName, Fields.Acknowledged.ToString, False, GetType(Boolean), , Unique.Utilities.DbFieldDefault.Required))
             .Add(New DBField(TableName, Fields.Acknowledged_By.ToString, False, GetType(String), 50, Unique.Utilities.DbFieldDefault.Required))
+            .Add(New DBField(TableName, Fields.NotificationError.ToString, False, GetType(String), , , , , , "The error raised while sending the notification."))
+            .Add(New DBField(TableName, Fields.NotificationSent.ToString, False, GetType(Boolean), , , , , , "Whether the notification was sent."))
+            .Add(New DBField(TableName, Fields.UCEStateGUID.ToString, False, GetType(Guid), , , , , , "The state the event belongs to."))
+            .Add(New DBField(TableName, Fields.eventLevel.ToString, False, GetType(Boolean), , , , , , "The level flag of the event."))
         End With
         Return m_DbFields
     End Function

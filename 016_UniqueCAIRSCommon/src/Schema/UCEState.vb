@@ -11,6 +11,8 @@ Partial Public Class UCEState
     Last_Updated
     Current_Status
     Last_Collected
+    DateLastError
+    UCECollectionMonitorGUID
   End Enum
 
   ''' <summary>
@@ -45,6 +47,8 @@ Partial Public Class UCEState
       ' Values for Current_Status are offered through a dropdown built from UCEStatus.
       .Add(New DBField(TableName, Fields.Current_Status.ToString, False, GetType(System.Byte), , Unique.Utilities.DbFieldDefault.Required, , , , , , GetUCEStateDropdownManager()))
       .Add(New DBField(TableName, Fields.Last_Collected.ToString, False, GetType(System.DateTime), , Unique.Utilities.DbFieldDefault.Required))
+      .Add(New DBField(TableName, Fields.DateLastError.ToString, False, GetType(DateTime), , , , , , "The date of the last error."))
+      .Add(New DBField(TableName, Fields.UCECollectionMonitorGUID.ToString, False, GetType(Guid), , , , , , "The collection monitor of the state."))
     End With
     Return m_DbFields
   End Function

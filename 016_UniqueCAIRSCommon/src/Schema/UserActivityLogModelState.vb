@@ -38,6 +38,8 @@ Namespace Schema
 			LogGUID
 			ModelStateHash
 			ModelStateSize
+			ModelState
+			RelatedRecord_GUID
 		End Enum
 #End Region
 		Default Public Overloads ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
@@ -72,6 +74,8 @@ Namespace Schema
 				' column.
 				.Add(New DBField(TableName, Fields.ModelStateHash.ToString, True, GetType(SqlBinary), p_fieldDescription:="Stores historical information regarding User Activity with a specified storage format."))
 				.Add(New DBField(TableName, Fields.ModelStateSize.ToString, True, GetType(Integer), p_fieldDescription:="Defines Model State Size which limits the amount of historical information stored."))
+				.Add(New DBField(TableName, Fields.ModelState.ToString, False, GetType(String), , , , , , "The model state of the logged activity."))
+				.Add(New DBField(TableName, Fields.RelatedRecord_GUID.ToString, False, GetType(Guid), , , , , , "The record the activity relates to."))
 
 			End With
 

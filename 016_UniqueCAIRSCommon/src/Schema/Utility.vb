@@ -1591,6 +1591,9 @@ Namespace Schema
           [PrimaryExtension]
           [DNRESULT]
           [FORWARDDN]
+          [CSET]
+          [DN_TYPE]
+          [TABLE_ID]
         End Enum
 
 #End Region
@@ -1714,6 +1717,9 @@ Namespace Schema
           [Building]
           [Native_NAT_Address]
           [MAC_Address]
+          [Port_Level0]
+          [Port_Level1]
+          [TABLE_Name]
         End Enum
 #End Region
 
@@ -1911,6 +1917,20 @@ Namespace Schema
           [OPTIONS]
           [MADN]
 
+          [Attributes]
+          [COR]
+          [CORDATA]
+          [CORVOICE]
+          [COS]
+          [COSDATA]
+          [COSVOICE]
+          [FeatureKeyMapping]
+          [IsPrimary]
+          [KEY_ASSIGNED_DNO]
+          [MISC]
+          [NAC]
+          [SDT_PEN]
+          [SDT_TYPE_OF_SET]
         End Enum
 
 
@@ -1938,6 +1958,7 @@ Namespace Schema
           [BUS_TYPE]
           STATUS
           EQN
+          [PORT]
         End Enum
 #End Region
 

@@ -64,6 +64,157 @@ Partial Public Class View
             m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.RAX), SwitchSyncNSetDeviceList.Fields.RAX.ToString, GetType(Integer)))
             ' RingType is exposed as Ring_Type, with an underscore, to match the enum member.
             m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.RingType), SwitchSyncNSetDeviceList.Fields.Ring_Type.ToString, GetType(String)))
+            ' Columns the switch sync DAOs (018) read and write on this view's rows; no table behind the
+            ' view holds them, so they come back NULL (Card_Type, PortGUID and SetMainGUID come from the main view).
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ACDGroup.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.AlertGroupGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.AllowedFeatures.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.AnnexGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.AnnouncementMessageGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Attributes.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.BillingGroup.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ButtonLayout.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ButtonPosition.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ButtonSetGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CAIRSDirectoryID.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CabinetGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CairsAssignment.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CairsPort.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CairsPortSet.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CallPickUpGroup.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.Card_Type), SwitchSyncNSetDeviceList.Fields.CardType.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ComponentPath.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ControlReportingUnitName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ControlReportingUnitNumber.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ControlReportingUnitType.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CustomText_Guid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DEVICEPIM.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DIALPLANDN_GUID2.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DIRECTORYNUMBERINDEX.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DataSwitchLineClassCodeGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DeviceCategory.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DeviceGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Device_Guid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Device_Name.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DialPlanDN_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DirectoryNum.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DirectoryNumberGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DirectoryNumber_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DisplayName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.DisplayPosition.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.EnterpriseDevComment.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.EnterpriseGroupList.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.FEATUREKEYMAP_NAME.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.FeatureKeyMapName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Floor_Name.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.GUID_SetMain.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.GUID_SetType.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.HardwareGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.HardwareTypeGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.HideNumberFromCallerID.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.HotlineGroup.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.IncomingCoverageNumberOfRings.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.InterComgroupString.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.IntercomGroup.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.InvestigationAlert.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.LINECLASSCODECODE.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Language_Guid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.LastSyncSwitchButtonGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.LastSyncSwitchPortGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.LastSyncSwitchSetGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.LastSyncTerminationCheckout.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.LineGroupGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Location.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ManualInstrumentText.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ManualInstruments.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.MeridianSetDeviceID.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.MinimumGroupNumber.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.MpNode.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Number.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.NumberMatching.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Number_Guid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Number_of_Side.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.OCAButtonLabel.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.OCACaptionText.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ORIGINAL_LINECLASSCODE_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.OSNTeam_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.OutgoingCoverageCustomMessage.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PIMStringUsed.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PageVariant.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PagingGroupGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ParentButtonNumber.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ParentSetGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PhysicalTerminationPoint.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PilotNumber_DirectoryNumberGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Port.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortAssignment.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortCount.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.PortGUID), SwitchSyncNSetDeviceList.Fields.PortGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortNumber.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortSetGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortSetTypeSwitch.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortString.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PortType.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Port_OFCV.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Port_Type_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Port_Type_Order.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PrimaryDirectoryLineListing.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.PriorityMode.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ProfileDigit.ToString, GetType(Int32)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ProgrammableButtons.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Quantity.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.RSTModeCode.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.RebootPriority.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.RingingGroup.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.RoutingDestination.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SETTYPE_FEATUREKEYMAP_NAME.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SHAREDDN.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.ScheduleProfileGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SelectedAlertGroupGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetButtonNumber.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetDevice.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetDeviceButtonSetting.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetDeviceGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetDeviceMainGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetDevice_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetKey.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(oView_SwitchSyncNSetMain.ViewName, oView_SwitchSyncNSetMain.Fn(SwitchSyncNSetMain.Fields.SetMainGUID), SwitchSyncNSetDeviceList.Fields.SetMainGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetMain_Guid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetTypeInSetTemplate.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SetType_Int.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Site.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SiteText.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SiteType.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SupressProtection.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchDeviceGuid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchFeatureGroupName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchFeatureString.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchLineTypeGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchOSNTeam_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchReports_EWSD_SetDevice_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchReports_EWSD_SetDevice_SetGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Switch_DataLcc.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Switch_Guid2.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Switch_LCC.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Switch_MAC_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Switch_TName.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.TAG_Guid.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.TranslationCode.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.UnitType_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.UnitType_Name.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_CallAppNum.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Extension_Number.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_FKM.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Features.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Floor_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Intercom.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_MAC_GUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Pickup_Group.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_RAX.ToString, GetType(Int32)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_STN.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Set_Name.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.dirGUID.ToString, GetType(Guid)))
             Return m_DbFields
 
         End Function
@@ -105,6 +256,155 @@ Partial Public Class View
             CXGRP
             RAX
             Ring_Type
+            ACDGroup
+            AlertGroupGUID
+            AllowedFeatures
+            AnnexGUID
+            AnnouncementMessageGUID
+            Attributes
+            BillingGroup
+            ButtonLayout
+            ButtonPosition
+            ButtonSetGUID
+            CAIRSDirectoryID
+            CabinetGUID
+            CairsAssignment
+            CairsPort
+            CairsPortSet
+            CallPickUpGroup
+            CardType
+            ComponentPath
+            ControlReportingUnitName
+            ControlReportingUnitNumber
+            ControlReportingUnitType
+            CustomText_Guid
+            DEVICEPIM
+            DIALPLANDN_GUID2
+            DIRECTORYNUMBERINDEX
+            DataSwitchLineClassCodeGUID
+            DeviceCategory
+            DeviceGUID
+            Device_Guid
+            Device_Name
+            DialPlanDN_GUID
+            DirectoryNum
+            DirectoryNumberGUID
+            DirectoryNumber_GUID
+            DisplayName
+            DisplayPosition
+            EnterpriseDevComment
+            EnterpriseGroupList
+            FEATUREKEYMAP_NAME
+            FeatureKeyMapName
+            Floor_Name
+            GUID
+            GUID_SetMain
+            GUID_SetType
+            HardwareGUID
+            HardwareTypeGUID
+            HideNumberFromCallerID
+            HotlineGroup
+            IncomingCoverageNumberOfRings
+            InterComgroupString
+            IntercomGroup
+            InvestigationAlert
+            LINECLASSCODECODE
+            Language_Guid
+            LastSyncSwitchButtonGUID
+            LastSyncSwitchPortGUID
+            LastSyncSwitchSetGUID
+            LastSyncTerminationCheckout
+            LineGroupGUID
+            Location
+            ManualInstrumentText
+            ManualInstruments
+            MeridianSetDeviceID
+            MinimumGroupNumber
+            MpNode
+            Number
+            NumberMatching
+            Number_Guid
+            Number_of_Side
+            OCAButtonLabel
+            OCACaptionText
+            ORIGINAL_LINECLASSCODE_GUID
+            OSNTeam_GUID
+            OutgoingCoverageCustomMessage
+            PIMStringUsed
+            PageVariant
+            PagingGroupGUID
+            ParentButtonNumber
+            ParentSetGUID
+            PhysicalTerminationPoint
+            PilotNumber_DirectoryNumberGUID
+            Port
+            PortAssignment
+            PortCount
+            PortGUID
+            PortNumber
+            PortSetGUID
+            PortSetTypeSwitch
+            PortString
+            PortType
+            Port_OFCV
+            Port_Type_GUID
+            Port_Type_Order
+            PrimaryDirectoryLineListing
+            PriorityMode
+            ProfileDigit
+            ProgrammableButtons
+            Quantity
+            RSTModeCode
+            RebootPriority
+            RingingGroup
+            RoutingDestination
+            SETTYPE_FEATUREKEYMAP_NAME
+            SHAREDDN
+            ScheduleProfileGUID
+            SelectedAlertGroupGUID
+            SetButtonNumber
+            SetDevice
+            SetDeviceButtonSetting
+            SetDeviceGUID
+            SetDeviceMainGUID
+            SetDevice_GUID
+            SetKey
+            SetMainGUID
+            SetMain_Guid
+            SetTypeInSetTemplate
+            SetType_Int
+            Site
+            SiteText
+            SiteType
+            SupressProtection
+            SwitchDeviceGuid
+            SwitchFeatureGroupName
+            SwitchFeatureString
+            SwitchLineTypeGUID
+            SwitchOSNTeam_GUID
+            SwitchReports_EWSD_SetDevice_GUID
+            SwitchReports_EWSD_SetDevice_SetGUID
+            Switch_DataLcc
+            Switch_Guid2
+            Switch_LCC
+            Switch_MAC_GUID
+            Switch_TName
+            TAG_Guid
+            TranslationCode
+            UnitType_GUID
+            UnitType_Name
+            Value_CallAppNum
+            Value_Extension_Number
+            Value_FKM
+            Value_Features
+            Value_Floor_GUID
+            Value_Intercom
+            Value_MAC_GUID
+            Value_Pickup_Group
+            Value_RAX
+            Value_STN
+            Value_Set_Name
+            dirGUID
         End Enum
 
 

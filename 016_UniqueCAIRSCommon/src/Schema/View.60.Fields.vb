@@ -18,6 +18,7 @@ Namespace Schema
                 DirectoryLineGUID
                 Date_Last_Deleted
                 Months_Before_Reuse
+                Entitled
             End Enum
         End Class
     End Class

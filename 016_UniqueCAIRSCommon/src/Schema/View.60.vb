@@ -548,6 +548,8 @@ Namespace Schema
 				' appear in the field list. The select loop skips them.
 				m_DbFields.Add(New Utilities.DBField(ViewName, [Fn](DirectoryNumberBySwitch.Fields.SwitchGUID), [Fn](DirectoryNumberBySwitch.Fields.SwitchGUID), GetType(System.Guid)))
 				m_DbFields.Add(New Utilities.DBField(ViewName, [Fn](DirectoryNumberBySwitch.Fields.Status), [Fn](DirectoryNumberBySwitch.Fields.Status), GetType(System.String)))
+				' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+				m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", Fields.Entitled.ToString, GetType(String)))
 
 				'---Then adding the Date_Last_Deleted and NumberPlanMain.Months_Before_Reuse fields
 				m_DbFields.Add(nt(NumberPlanListing.Fields.Date_Last_Deleted), DirectoryNumberBySwitch.Fields.Date_Last_Deleted.ToString)

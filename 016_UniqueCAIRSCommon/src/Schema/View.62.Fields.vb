@@ -62,6 +62,16 @@ Namespace Schema
                 SiteGUID
                 Date_Last_Deleted
                 Months_Before_Reuse
+                ' Named by 024 frmDirectoryNumberPicker: DirectoryNumber and DirectoryNumberState are
+                ' Directory_Number and Status under the names the picker reads; the other five no
+                ' table holds, so the view gives them as nullable (NULL) columns.
+                DirectoryNumber
+                DirectoryNumberState
+                DeviceName
+                PortDescription
+                SubscriberStatus
+                ServiceProvider
+                Community
             End Enum
         End Class
     End Class

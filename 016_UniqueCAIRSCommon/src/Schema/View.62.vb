@@ -175,6 +175,15 @@ Namespace Schema
                 m_DbFields.Add(New DBField(numPlanSiteAssociation.TableName, numPlanSiteAssociation.Fn(NumberPlanSiteAssociation.Fields.SiteGUID), View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.SiteGUID.ToString, GetType(System.Guid)))
                 m_DbFields.Add(DirNumBySwitch.ViewFieldItem(View.DirectoryNumberBySwitchForVoIp.Fields.Date_Last_Deleted), View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Date_Last_Deleted.ToString)
                 m_DbFields.Add(DirNumBySwitch.ViewFieldItem(View.DirectoryNumberBySwitchForVoIp.Fields.Months_Before_Reuse), View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Months_Before_Reuse.ToString)
+                ' The picker's names for the number and its state (the same source columns).
+                m_DbFields.Add(New DBField(DirNumBySwitch.ViewName, View.DirectoryNumberBySwitchForVoIp.Fields.Directory_Number.ToString, View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumber.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(DirNumBySwitch.ViewName, View.DirectoryNumberBySwitchForVoIp.Fields.Status.ToString, View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumberState.ToString, GetType(System.String)))
+                ' No source table holds these: an empty table name builds "NULL AS <name>".
+                m_DbFields.Add(New DBField(String.Empty, "NULL", View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.DeviceName.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.PortDescription.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.SubscriberStatus.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.ServiceProvider.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Community.ToString, GetType(System.String)))
 
                 Return m_DbFields
             End Function

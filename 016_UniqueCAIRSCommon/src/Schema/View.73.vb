@@ -17,6 +17,7 @@ Partial Public Class View
             GUID
             ManufacturerName
             Feature_Category
+            FeatureParameterPrefix
         End Enum
 
         Private Function GetFields() As DBFieldCollection
@@ -30,6 +31,8 @@ Partial Public Class View
             m_DbFields.Add(New DBField("SwitchFeatureCode", SwitchFeatureCode.Fields.Manufacturer_Feature_Name.ToString, Fields.Manufacturer_Feature_Name.ToString, GetType(String)))
             ' The view column is named Category, though its source column is Feature_Category.
             m_DbFields.Add(New DBField("SwitchFeatureCode", SwitchFeatureCode.Fields.Feature_Category.ToString, Fields.Category.ToString, GetType(Byte)))
+            ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.FeatureParameterPrefix.ToString, GetType(String)))
             Return m_DbFields
         End Function
 

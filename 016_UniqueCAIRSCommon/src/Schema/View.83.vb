@@ -160,6 +160,19 @@ Namespace Schema
                 Features
                 SetButtonFeatures_CAIRS
                 SetButtonBFTN_CAIRS
+                ' Column and field names the switch sync (018) reads from sync rows and their mapping tables.
+                Fn
+                Label
+                textID
+                Type
+                BaseSetGUID
+                ActualBaseSetGUID
+                SwitchReportView
+                TelephoneNumber
+                ExpansionModuleName
+                DeviceCountGUID
+                Emergency
+                Number
             End Enum
 
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties

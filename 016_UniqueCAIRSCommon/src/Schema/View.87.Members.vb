@@ -14,7 +14,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class ConfiguredSetButtonProperties
-            Public Const ViewNameShared As String = "ConfiguredSetButtonDetails"
+            Public Const ViewNameShared As String = "ConfiguredSetButtonProperties"
             Private m_DbFields As DBFieldCollection
         End Class
     End Class

@@ -32,6 +32,7 @@ Namespace Schema
                 SetGUID
                 SiteGUID
                 Button_Number
+                NumberPlanMainGUID
             End Enum
 
             ''' <summary>
@@ -50,6 +51,8 @@ Namespace Schema
                 ' Set_Category is a Byte with no value list attached, so callers see the raw
                 ' number.
                 m_DbFields.Add(New DBField(objSetType.TableName, objSetType.Fn(SetType.Fields.Set_Category, False), Fn(Fields.Set_Category, False), GetType(Byte), Nothing, Nothing, Nothing, False, Nothing, Nothing))
+                ' The number plan listing of the directory line (018 SwitchSyncComparison filters by it).
+                m_DbFields.Add(New DBField(objDirectoryLine.TableName, objDirectoryLine.Fn(DirectoryLine.Fields.NumberPlanListingGUID, False), Fn(Fields.NumberPlanMainGUID, False), GetType(Guid), Nothing, Nothing, Nothing, False, Nothing, Nothing))
 
                 Return m_DbFields
             End Function

@@ -20,6 +20,30 @@ Partial Public Class View
             ConfSetButtonType = SetButton.Fields.Program_Key_Type_
             Appearance_Type                     ' single, multiple primary, multiple secondary
             NumberPlanListingGUID               ' from the directory line; GetFields adds it after the set button fields
+            ' Further columns of the view (set button, directory line, group members, line properties) named by the client.
+            GUID
+            SetGUID
+            Button_Number
+            Button_Type
+            Button_Channel
+            SetButtonGUID
+            DirectoryLineGUID
+            DirLinePropsGUID
+            PrimaryDirectoryLineListingGUID
+            DirectoryLinePropertiesGUID
+            PortGUID
+            IntercomGroupGUID
+            CallPickUpGroupGUID
+            Call_Appearance_Number
+            AcdGroupGUID
+            Public_Display_Name
+            ClassOfServiceGUID
+            COSNameGUID
+            ClassOfRestrictionGUID
+            CORNameGUID
+            IntercomGroupMemberGUID
+            CallPickUpGroupMemberGUID
+            AutomaticCallDistributionMemberGUID
         End Enum
 
         Private Function GetFields() As Utilities.DBFieldCollection

@@ -168,6 +168,19 @@ Partial Public Class View
             Feature_Name
             Add_Feature_Code
             Delete_Feature_Code
+            CODE
+            Column
+            DisplayOption
+            DisplayText
+            ExternalData
+            FeatureButtonTypeGUID
+            GenericData_CAIRS_Only
+            PHYS_BUTTON_SORT
+            Row
+            SetTypeGUID
+            SpeedDial
+            Text_CAIRS_Only
+            feature_status
         End Enum
 #Region "IDatabaseView implementation"
 
@@ -254,6 +267,20 @@ Partial Public Class View
             m_DbFields.Add(New DBField("SwitchFeaturesDetailed", View.SwitchFeaturesDetailed.Fields.Category.ToString, Fields.Category.ToString, GetType(Integer)))
             m_DbFields.Add(New DBField("SwitchFeaturesDetailed", View.SwitchFeaturesDetailed.Fields.Add_Feature_Code.ToString, Fields.Add_Feature_Code.ToString, GetType(String)))
             m_DbFields.Add(New DBField("SwitchFeaturesDetailed", View.SwitchFeaturesDetailed.Fields.Delete_Feature_Code.ToString, Fields.Delete_Feature_Code.ToString, GetType(String)))
+            ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CODE.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.Column.ToString, GetType(Int32)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.DisplayOption.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.DisplayText.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.ExternalData.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.FeatureButtonTypeGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.GenericData_CAIRS_Only.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.PHYS_BUTTON_SORT.ToString, GetType(Int32)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.Row.ToString, GetType(Int32)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.SetTypeGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.SpeedDial.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.Text_CAIRS_Only.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.feature_status.ToString, GetType(String)))
             Return m_DbFields
         End Function
         Public ReadOnly Property ViewName() As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName

@@ -76,6 +76,9 @@ Public Class WorkFlowFieldOld
 
         m_DbFields.Add(New DBField(TableName, Fields.DisplayName.ToString, False, GetType(String), 0, _
             DbFieldDefault.InitialBlank, Nothing,,, ""))
+        m_DbFields.Add(New DBField(TableName, Fields.FieldGroup.ToString, False, GetType(String), 50, , , , , "The group of the field."))
+        m_DbFields.Add(New DBField(TableName, Fields.HasResolutionInfo.ToString, False, GetType(Boolean), , , , , , "Whether the field holds resolution information."))
+        m_DbFields.Add(New DBField(TableName, Fields.Required.ToString, False, GetType(Boolean), , , , , , "Whether the field is required."))
 
         Return m_DbFields
     End Function
@@ -130,6 +133,9 @@ Public Class WorkFlowFieldOld
         IsDataGroup
         IsInGroup
         DisplayName
+        FieldGroup
+        HasResolutionInfo
+        Required
     End Enum
 
     Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

@@ -33,6 +33,9 @@ Namespace Schema
       IsComponent
       Active
       Deleted
+      FieldGroup
+      HasResolutionInfo
+      Required
     End Enum
 
     Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
@@ -59,6 +62,9 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.IsComponent.ToString, False, GetType(Boolean), , , , , , "Provides the Is Component for the Work Order Field."))
       m_DbFields.Add(New DBField(TableName, Fields.Active.ToString, False, GetType(Boolean), , , , , , "Indicates whether the Work Order Field is active."))
       m_DbFields.Add(New DBField(TableName, Fields.Deleted.ToString, False, GetType(Boolean), , , , , , "Indicates that the Work Order Field was deleted."))
+      m_DbFields.Add(New DBField(TableName, Fields.FieldGroup.ToString, False, GetType(String), 50, , , , , "The group of the field."))
+      m_DbFields.Add(New DBField(TableName, Fields.HasResolutionInfo.ToString, False, GetType(Boolean), , , , , , "Whether the field holds resolution information."))
+      m_DbFields.Add(New DBField(TableName, Fields.Required.ToString, False, GetType(Boolean), , , , , , "Whether the field is required."))
 
       Return m_DbFields
 

@@ -75,6 +75,15 @@ Namespace Schema
 			StatusSequence
 			StreetGUID
 			PowerGroupGUID
+			ClrGUID
+			GeneralTaskNPA
+			IR_Log_GUID
+			ServiceTypeGUID
+			SubscriberFirstName
+			TemplateGUID
+			TitleCode
+			TroubleGUID
+			WorkOrderAssignedDate
 		End Enum
 
 		Private Const TblName As String = "Work_Order_Main"
@@ -193,6 +202,15 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.StatusSequence.ToString, False, GetType(Integer), 0, DbFieldDefault.Other, , , , "Sequence of the order's status changes; a new order starts at 0."))
 			m_DbFields.Add(New DBField(TableName, Fields.StreetGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, , , , "Street of the order."))
 			m_DbFields.Add(New DBField(TableName, Fields.PowerGroupGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, , , , "Power group of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.ClrGUID.ToString, False, GetType(Guid), , , , , , "The CLR record of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.GeneralTaskNPA.ToString, False, GetType(String), 10, , , , , "The NPA of the general task of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.IR_Log_GUID.ToString, False, GetType(Guid), , , , , , "The IR log of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.ServiceTypeGUID.ToString, False, GetType(Guid), , , , , , "The service type of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.SubscriberFirstName.ToString, False, GetType(String), 50, , , , , "The first name of the subscriber of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.TemplateGUID.ToString, False, GetType(Guid), , , , , , "The template the order was made from."))
+			m_DbFields.Add(New DBField(TableName, Fields.TitleCode.ToString, False, GetType(String), 50, , , , , "The title code of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.TroubleGUID.ToString, False, GetType(Guid), , , , , , "The trouble record of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.WorkOrderAssignedDate.ToString, False, GetType(DateTime), , , , , , "The date the order was assigned."))
 
 
 			Return m_DbFields

@@ -20,7 +20,7 @@ Namespace Schema
 			'Custom relationship for each billing component
 			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), "Circuit"))
 			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), "SetMain"))
-			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), "GeneralTaskMain"))
+			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), GeneralTaskMain.TblName))
 			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), BillingAccount.TblName))
 			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), "CellPhoneMain"))
 			props.CustomRelationshipList.Add(Meta.DBSchema.ForeignKeyDefinition.NewToGUID(TableName, Fn(Fields.RecordGUID), "SubscriberMain"))

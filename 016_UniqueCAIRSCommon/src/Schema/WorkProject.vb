@@ -62,6 +62,15 @@ Namespace Schema
 			General_Order_Date_4
 			General_Order_Date_5
 
+			DefaultFSL
+			DefaultManagerGUID
+			EnteredBy_SubscribersGUID
+			ExpediteOrder
+			NeedCompletedBy
+			OrderGUID
+			ProjectTCOSubscribersGUID
+			RequestorMainGUID
+			TroubleticketNumber
 		End Enum
 		''' <summary>
 		''' Both earlier names of the number column map to General_Order_Number, listed oldest
@@ -155,6 +164,15 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.General_Order_Date_3.ToString, False, GetType(DateTime), , , , , , "Miscellaneous date field for extra information related to this general order."))
 			m_DbFields.Add(New DBField(TableName, Fields.General_Order_Date_4.ToString, False, GetType(DateTime), , , , , , "Miscellaneous date field for extra information related to this general order."))
 			m_DbFields.Add(New DBField(TableName, Fields.General_Order_Date_5.ToString, False, GetType(DateTime), , , , , , "Miscellaneous date field for extra information related to this general order."))
+			m_DbFields.Add(New DBField(TableName, Fields.DefaultFSL.ToString, False, GetType(String), 50, , , , , "The default FSL of the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.DefaultManagerGUID.ToString, False, GetType(Guid), , , , , , "The default manager of the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.EnteredBy_SubscribersGUID.ToString, False, GetType(Guid), , , , , , "The subscriber who entered the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.ExpediteOrder.ToString, False, GetType(Boolean), , , , , , "Whether the orders of the project are expedited."))
+			m_DbFields.Add(New DBField(TableName, Fields.NeedCompletedBy.ToString, False, GetType(Date), , , , , , "The date the project must be completed by."))
+			m_DbFields.Add(New DBField(TableName, Fields.OrderGUID.ToString, False, GetType(Guid), , , , , , "The root order of the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.ProjectTCOSubscribersGUID.ToString, False, GetType(Guid), , , , , , "The TCO subscriber of the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.RequestorMainGUID.ToString, False, GetType(Guid), , , , , , "The requestor of the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.TroubleticketNumber.ToString, False, GetType(String), 50, , , , , "The trouble ticket number of the project."))
 			Return m_DbFields
 		End Function
 

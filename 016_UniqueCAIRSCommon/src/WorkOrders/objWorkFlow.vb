@@ -1103,6 +1103,11 @@ End Class
         HGs = 13
         SBCServers = 14
         VMBox = 15
+        ESTACareSquadOrderAssoc = 16
+        SetRelocateAssoc = 17
+        SetReactivateAssoc = 18
+        ' A record the work order is built from that is none of the above (set management's "open a work order"); next free value.
+        NotApplicable = 19
     End Enum
 
 End Class

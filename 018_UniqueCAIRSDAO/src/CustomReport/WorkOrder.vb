@@ -395,7 +395,7 @@ Friend Class WorkOrder
         Dim orderGuid As Guid = Me.GetOrderGUID(Me.CurrentOrderRow)
 
         ' Reads every related record row of the current order, all component types together.
-        Dim srchGuid As New Search.Item(orderGuidField, Search.Operative.Equal, orderGuid, DbType.Guid)
+        Dim srchGuid As New Search.SearchItem(orderGuidField, Search.Operative.Equal, orderGuid, DbType.Guid)
         Dim relatedTable As DataTable = Me.Base.DoSelectWithoutDisplay(sch.TableName, srchGuid, False)
         Dim relatedRecords As New Common.Helpers.Table.WorkOrder.RelatedRecords(sch, relatedTable)
         Return relatedRecords
@@ -1211,8 +1211,8 @@ Friend Class WorkOrder
 
 		Dim schBAPL As New DTOTable.BilledAssignment.SchemaName
         Dim searchString As New Search.Group
-        searchString.AddItemToSearch(New Search.Item(schBAPL.FnItemType, Search.Operative.Equal, DTOTable.BilledAssignment.ItemType.Number, DbType.Byte))
-        searchString.AddItemToSearch(New Search.Item(schBAPL.FnItemNumberorName, Search.Operative.Equal, strNumber, DbType.String))
+        searchString.AddItemToSearch(New Search.SearchItem(schBAPL.FnItemType, Search.Operative.Equal, DTOTable.BilledAssignment.ItemType.Number, DbType.Byte))
+        searchString.AddItemToSearch(New Search.SearchItem(schBAPL.FnItemNumberorName, Search.Operative.Equal, strNumber, DbType.String))
 
         ' Finds a billed assignment of type Number whose number text equals the component's. When
         ' none is found the link stays empty.
@@ -1379,7 +1379,7 @@ Friend Class WorkOrder
             Dim parentValue As Object = trRelated.Item(rel.ParentColumnName)
             ' Every relationship pair becomes an equality on the parent row's value, typed by the
             ' pair's DataType.
-            tiFill.SearchGroup.AddItemToSearch(New Search.Item(rel.RelatedColumnName, Search.Operative.Equal, parentValue, rel.DataType))
+            tiFill.SearchGroup.AddItemToSearch(New Search.SearchItem(rel.RelatedColumnName, Search.Operative.Equal, parentValue, rel.DataType))
         Next
 
 		For Each deepSearch As Data.ICustomSearchBuilder In childTable.CustomSearchList
@@ -1464,7 +1464,7 @@ Friend Class WorkOrder
             Dim fnName As String = sch.Fn(Common.Schema.WorkFlowCustomField.Fields.Name)
 
             ' The search value is only a placeholder; the CustomFieldGUID setter replaces it.
-            Dim itSearchFlowFieldGuid As New Search.Item(fnGUID, Search.Operative.Equal, Me.CustomFieldGUID, DbType.Guid)
+            Dim itSearchFlowFieldGuid As New Search.SearchItem(fnGUID, Search.Operative.Equal, Me.CustomFieldGUID, DbType.Guid)
             Me.m_dbCmdFlowField = Me.Base.BuildCommandWithoutDisplay(Me.m_helpDAO, sch.TableName, itSearchFlowFieldGuid, Nothing, 1, fnName)
         End Sub
 
@@ -1481,9 +1481,9 @@ Friend Class WorkOrder
             Dim sgSearchOrderFields As New Search.Group
             ' Parameters are set by position later: 0 is the field name and 1 is the order GUID.
             ' Keep the items in this order. The empty name and GUID are placeholders.
-            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnName, Search.Operative.Equal, String.Empty, DbType.String))
-            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnOrderGUID, Search.Operative.Equal, System.Guid.Empty, DbType.Guid))
-            sgSearchOrderFields.AddItemToSearch(New Search.Item(fnDeleted, Search.Operative.Equal, False, DbType.Boolean))
+            sgSearchOrderFields.AddItemToSearch(New Search.SearchItem(fnName, Search.Operative.Equal, String.Empty, DbType.String))
+            sgSearchOrderFields.AddItemToSearch(New Search.SearchItem(fnOrderGUID, Search.Operative.Equal, System.Guid.Empty, DbType.Guid))
+            sgSearchOrderFields.AddItemToSearch(New Search.SearchItem(fnDeleted, Search.Operative.Equal, False, DbType.Boolean))
 
             Dim fnExtendedValue As String = schOrderField.Fn(Common.Schema.WorkOrderField.Fields.ExtendedValue)
             ' Falls back to Value when ExtendedValue is NULL and keeps the ExtendedValue column

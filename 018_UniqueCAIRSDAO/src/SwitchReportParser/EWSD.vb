@@ -137,7 +137,7 @@ Namespace SwitchReportParser
 
                     result = rpt.ParseFile
 
-                Case Common.SwitchReports.SwitchReportNames.EWSD_FKM
+                Case Common.SwitchReports.SwitchReportNames.EWSD_Feature_Key_Map
 
 
                     Dim rpt As FKM
@@ -163,7 +163,7 @@ Namespace SwitchReportParser
                     result = rpt.ParseFile
 
 
-                Case Common.SwitchReports.SwitchReportNames.EWSD_MLHG
+                Case Common.SwitchReports.SwitchReportNames.EWSD_MultiLine_Hunt_Group
 
                     Dim rpt As MLHG
 

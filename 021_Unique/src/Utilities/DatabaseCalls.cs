@@ -90,5 +90,15 @@ namespace Unique.Utilities
                 return db.FirstOrDefault<T>(sql);
             }
         }
+
+        /// <summary>The only row's value, or default(T) when there is none; throws when the query returns more than one row.</summary>
+        public static T GenericFetchSingle<T>(Sql sql, bool useExtendedTimeout)
+        {
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            {
+                if (useExtendedTimeout) db.CommandTimeout = DAOSettings.CommandTimeoutExtended;
+                return db.SingleOrDefault<T>(sql);
+            }
+        }
     }
 }

@@ -23,6 +23,25 @@ namespace Unique.Utilities
             return document;
         }
 
+        /// <summary>
+        /// The note HTML as XAML text: a FlowDocument (asFlowDocument) or a Section holding the
+        /// same blocks (to be pasted into another document).
+        /// </summary>
+        public static string ConvertHtmlToXaml(string html, bool asFlowDocument)
+        {
+            FlowDocument document = ConvertHtmlToFlowDocument(html);
+            if (asFlowDocument) return System.Windows.Markup.XamlWriter.Save(document);
+
+            var section = new Section();
+            while (document.Blocks.FirstBlock != null)
+            {
+                Block block = document.Blocks.FirstBlock;
+                document.Blocks.Remove(block);
+                section.Blocks.Add(block);
+            }
+            return System.Windows.Markup.XamlWriter.Save(section);
+        }
+
         private static void AddBlocks(HtmlNode parent, BlockCollection blocks)
         {
             // Text and inline tags between block tags are gathered into one paragraph.

@@ -18,7 +18,13 @@ namespace Unique.Bindable
         /// <summary>
         /// True once a property took a new value; the owner clears it when the changes are saved.
         /// </summary>
-        public bool HasChanges { get; set; }
+        public virtual bool HasChanges { get; set; }
+
+        /// <summary>
+        /// Whether a property change marks the model as changed (True unless the model turns it
+        /// off, e.g. while it fills itself from loaded data).
+        /// </summary>
+        protected bool DefaultTrackChangesValue { get; set; } = true;
 
         /// <summary>
         /// Raises PropertyChanged; with setHasChanges False (for values derived from others) the
@@ -26,7 +32,7 @@ namespace Unique.Bindable
         /// </summary>
         protected virtual void OnPropertyChanged(string propertyName, bool setHasChanges = true)
         {
-            if (setHasChanges) this.HasChanges = true;
+            if (setHasChanges && DefaultTrackChangesValue) this.HasChanges = true;
             this.PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
         }
 

@@ -342,7 +342,7 @@ Namespace UIHelper.Note
 			Else
 				' DirectCast throws if "DTOList" does not hold a List(Of DTOBasic).
 				Dim DTOCategoryList = DirectCast(e.HashTable("DTOList"), List(Of Unique.DTO.Table.NoteCategory.DTOBasic))
-				For Each dto In DTOCategoryList
+				For Each dto As Unique.DTO.Table.NoteCategory.DTOBasic In DTOCategoryList
 					Dim category = New Unique.WPFToolKit.Note.CategoryViewModel(dto)
 					categories.Add(category)
 				Next

@@ -26,7 +26,7 @@ namespace Unique.CAIRS.Repairs.Cisco
             // Each switch is converted on its own; a switch with no legacy records simply passes
             // through.
             List<SwitchInstance> switches = SwitchDataManager<SwitchInstance>
-                .DoGetSwitches(Unique.DTO.Table.Switch.SwitchType.Cisco);
+                .DoGetSwitches(Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager);
 
             foreach (SwitchInstance switchItem in switches)
                 Framework.StandardSets.Sync.Cisco.CiscoLegacyToStandardSetConversion.ConvertLegacyRecords(switchItem);

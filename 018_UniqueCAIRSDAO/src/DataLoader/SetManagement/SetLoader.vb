@@ -84,9 +84,9 @@ Namespace DataLoader.SetManagement
 
             ' Every later step depends on this row, so a missing set stops the load before any
             ' other query runs.
-            Dim setMain As SetMain.FieldValueClass = LoadSet_SetMain(dsAll, p_setMainGuid)
-            Dim helpButton As Schema.SetButton = LoadSet_SetButton(dsAll, p_setMainGuid)
-            Dim helpLine As Schema.DirectoryLine = LoadSet_DirectoryLine(dsAll, helpButton)
+            Dim setMain As Unique.CAIRS.Common.Helpers.SetDevice.SetMain.FieldValueClass = LoadSet_SetMain(dsAll, p_setMainGuid)
+            Dim helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton = LoadSet_SetButton(dsAll, p_setMainGuid)
+            Dim helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine = LoadSet_DirectoryLine(dsAll, helpButton)
             LoadSet_DirectoryLineProperties(dsAll, helpLine)
             ' Skipped for an empty template GUID, so the SetTemplate table can be absent from the
             ' returned DataSet.
@@ -117,13 +117,13 @@ Namespace DataLoader.SetManagement
             Return helpMain.Values
         End Function
 
-        Private Function LoadSet_SetButton(ByVal dsAll As DataSet, ByVal p_setMainGuid As Guid) As SetButton
+        Private Function LoadSet_SetButton(ByVal dsAll As DataSet, ByVal p_setMainGuid As Guid) As Unique.CAIRS.Common.Helpers.SetDevice.SetButton
             dsAll.Tables.Add(m_cmdSetButton.FillDataTable(p_setMainGuid))
-            Dim helpButton As Schema.SetButton = New SetButton(dsAll)
+            Dim helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton = New Unique.CAIRS.Common.Helpers.SetDevice.SetButton(dsAll)
             Return helpButton
         End Function
 
-        Private Function LoadSet_DirectoryLine(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton) As DirectoryLine
+        Private Function LoadSet_DirectoryLine(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton) As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine
             'At the moment, either each set button has no dir line, or all the set buttons have dir lines.  However, I will load the set button dir lines in one loop, just in case.
             If helpButton.RowCount = 0 Then
                 ' With no buttons, the schema flag still creates the DirectoryLine table, so the
@@ -134,16 +134,16 @@ Namespace DataLoader.SetManagement
                 ' so firstLoop must turn False after the first call.
                 Dim firstLoop As Boolean = True
                 For Each row As DataRow In helpButton.Table.Rows
-                    Dim fieldValue As SetButton.FieldValueClass = helpButton.GetRowValues(row)
+                    Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.SetButton.FieldValueClass = helpButton.GetRowValues(row)
                     m_cmdDirectoryLine.FillDataSet(dsAll, firstLoop, fieldValue.GUID)
                     firstLoop = False
                 Next
             End If
-            Dim helpLine As Schema.DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine = New Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine(dsAll)
             Return helpLine
         End Function
 
-        Private Sub LoadSet_DirectoryLineProperties(ByVal dsAll As DataSet, ByVal helpLine As Schema.DirectoryLine)
+        Private Sub LoadSet_DirectoryLineProperties(ByVal dsAll As DataSet, ByVal helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine)
             If helpLine.RowCount = 0 Then
                 m_cmdDirLineProps.FillDataSet(dsAll, True)
             Else
@@ -153,7 +153,7 @@ Namespace DataLoader.SetManagement
                 ' two queries.
                 Dim dictLineProps As New Dictionary(Of Guid, Byte)
                 For Each row As DataRow In helpLine.Table.Rows
-                    Dim fieldValue As DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
+                    Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
                     Dim nextLinePropsGUID As Guid = fieldValue.DirLinePropsGUID
                     If dictLineProps.ContainsKey(nextLinePropsGUID) Then
                         Continue For
@@ -189,12 +189,12 @@ Namespace DataLoader.SetManagement
 #End Region
 
 #Region " Set Button Features "
-        Private Sub LoadSet_SetButtonFeatures(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
+        Private Sub LoadSet_SetButtonFeatures(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
             LoadSet_SetFeaturesByType(dsAll, helpButton, dictLineButtons, False, FeatureCategory.SetButtonUse)
         End Sub
 #End Region
 #Region " Set Button BFTN "
-        Private Sub LoadSet_SetButtonBFTN(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton)
+        Private Sub LoadSet_SetButtonBFTN(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton)
             LoadSet_SetButtonBFTNAssignments(dsAll, helpButton)
         End Sub
 #End Region
@@ -203,7 +203,7 @@ Namespace DataLoader.SetManagement
         ''' The feature category comes from the set type's CategoryType. An empty set type GUID
         ''' yields FeatureCategory.None without a query.
         ''' </summary>
-        Private Sub LoadSet_SetNumberFeatures(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton, ByVal setTypeGuid As Guid, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
+        Private Sub LoadSet_SetNumberFeatures(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton, ByVal setTypeGuid As Guid, ByVal dictLineButtons As Dictionary(Of Guid, Byte))
             Dim featureCategoryType As FeatureCategory = LoadSet_GetFeatureCategoryType(setTypeGuid)
             LoadSet_SetFeaturesByType(dsAll, helpButton, dictLineButtons, True, featureCategoryType)
         End Sub
@@ -213,12 +213,12 @@ Namespace DataLoader.SetManagement
         ''' False only those not in it. Every call writes into the same SetButtonFeaturesDetailed
         ''' table.
         ''' </summary>
-        Private Sub LoadSet_SetFeaturesByType(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte), ByVal loadForDirectory As Boolean, ByVal featureCategory As FeatureCategory)
+        Private Sub LoadSet_SetFeaturesByType(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton, ByVal dictLineButtons As Dictionary(Of Guid, Byte), ByVal loadForDirectory As Boolean, ByVal featureCategory As FeatureCategory)
             ' The table may already exist from the earlier pass. In that case no fill here may
             ' reload the schema, so firstLoop starts False.
             Dim firstLoop As Boolean = Not dsAll.Tables.Contains(m_cmdSetButtonFeaturesDetailed.TableOrViewName)
             For Each row As DataRow In helpButton.Table.Rows
-                Dim fieldValue As SetButton.FieldValueClass = helpButton.GetRowValues(row)
+                Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.SetButton.FieldValueClass = helpButton.GetRowValues(row)
                 Dim setButtonGuid As Guid = fieldValue.GUID
                 ' Example: with buttons A, B and C and dictLineButtons holding A and C, the False
                 ' pass queries B and the True pass queries A and C.
@@ -237,11 +237,11 @@ Namespace DataLoader.SetManagement
             End If
         End Sub
 
-        Private Sub LoadSet_SetButtonBFTNAssignments(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton)
+        Private Sub LoadSet_SetButtonBFTNAssignments(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton)
             ' BFTN assignments are read for every button, with or without a directory line.
             Dim firstLoop As Boolean = Not dsAll.Tables.Contains(m_cmdSetButtonBFTN.TableOrViewName)
             For Each row As DataRow In helpButton.Table.Rows
-                Dim fieldValue As SetButton.FieldValueClass = helpButton.GetRowValues(row)
+                Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.SetButton.FieldValueClass = helpButton.GetRowValues(row)
                 Dim setButtonGuid As Guid = fieldValue.GUID
                 m_cmdSetButtonBFTN.FillDataSet(dsAll, firstLoop, setButtonGuid)
                 firstLoop = False
@@ -255,10 +255,10 @@ Namespace DataLoader.SetManagement
         ''' <summary>
         ''' Used as a set of button GUIDs, so a button with several directory lines appears once.
         ''' </summary>
-        Private Function GetButtonGuidsHavingDirectoryLine(ByVal helpButton As Schema.SetButton, ByVal helpLine As Schema.DirectoryLine) As Dictionary(Of Guid, Byte)
+        Private Function GetButtonGuidsHavingDirectoryLine(ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton, ByVal helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine) As Dictionary(Of Guid, Byte)
             Dim dict As New Dictionary(Of Guid, Byte)
             For Each row As DataRow In helpLine.Table.Rows
-                Dim fieldValue As DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
+                Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
                 If Not dict.ContainsKey(fieldValue.SetButtonGUID) Then
                     dict.Add(fieldValue.SetButtonGUID, 0)
                 End If
@@ -273,14 +273,14 @@ Namespace DataLoader.SetManagement
         ''' Each button GUID is passed as the CallPickUpGroupGUID filter of the call pickup member
         ''' table. A repeated button GUID is queried only once.
         ''' </summary>
-        Private Function LoadSet_CallPickupMember(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton) As DirectoryLine
+        Private Function LoadSet_CallPickupMember(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton) As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine
             If helpButton.RowCount = 0 Then
                 m_cmdCallPickupMember.FillDataSet(dsAll, True, Guid.Empty)
             Else
                 Dim firstLoop As Boolean = True
                 Dim dict As New Dictionary(Of Guid, Byte)
                 For Each row As DataRow In helpButton.Table.Rows
-                    Dim fieldValue As SetButton.FieldValueClass = helpButton.GetRowValues(row)
+                    Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.SetButton.FieldValueClass = helpButton.GetRowValues(row)
                     Dim nextGuid As Guid = fieldValue.GUID
                     If dict.ContainsKey(nextGuid) Then
                         Continue For
@@ -291,7 +291,7 @@ Namespace DataLoader.SetManagement
                     firstLoop = False
                 Next
             End If
-            Dim helpLine As Schema.DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine = New Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine(dsAll)
             Return helpLine
         End Function
 #End Region
@@ -301,14 +301,14 @@ Namespace DataLoader.SetManagement
         ''' Same pattern as call pickup. Each distinct button GUID filters IntercomGroupMember by
         ''' IntercomGroupGUID.
         ''' </summary>
-        Private Function LoadSet_IntercomMember(ByVal dsAll As DataSet, ByVal helpButton As Schema.SetButton) As DirectoryLine
+        Private Function LoadSet_IntercomMember(ByVal dsAll As DataSet, ByVal helpButton As Unique.CAIRS.Common.Helpers.SetDevice.SetButton) As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine
             If helpButton.RowCount = 0 Then
                 m_cmdIntercomMember.FillDataSet(dsAll, True, Guid.Empty)
             Else
                 Dim firstLoop As Boolean = True
                 Dim dict As New Dictionary(Of Guid, Byte)
                 For Each row As DataRow In helpButton.Table.Rows
-                    Dim fieldValue As SetButton.FieldValueClass = helpButton.GetRowValues(row)
+                    Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.SetButton.FieldValueClass = helpButton.GetRowValues(row)
                     Dim nextGuid As Guid = fieldValue.GUID
                     If dict.ContainsKey(nextGuid) Then
                         Continue For
@@ -319,7 +319,7 @@ Namespace DataLoader.SetManagement
                     firstLoop = False
                 Next
             End If
-            Dim helpLine As Schema.DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine = New Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine(dsAll)
             Return helpLine
         End Function
 #End Region
@@ -329,14 +329,14 @@ Namespace DataLoader.SetManagement
         ''' Driven by directory lines, not buttons. Each distinct line GUID filters
         ''' AutomaticCallDistributionMember by AutomaticCallDistributionGUID.
         ''' </summary>
-        Private Function LoadSet_AutomaticCallDistributionMember(ByVal dsAll As DataSet, ByVal helpLine As Schema.DirectoryLine) As DirectoryLine
+        Private Function LoadSet_AutomaticCallDistributionMember(ByVal dsAll As DataSet, ByVal helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine) As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine
             If helpLine.RowCount = 0 Then
                 m_cmdAutomaticCallDistributionMember.FillDataSet(dsAll, True, Guid.Empty)
             Else
                 Dim firstLoop As Boolean = True
                 Dim dict As New Dictionary(Of Guid, Byte)
                 For Each row As DataRow In helpLine.Table.Rows
-                    Dim fieldValue As DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
+                    Dim fieldValue As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine.FieldValueClass = helpLine.GetRowValues(row)
                     Dim nextCTIGuid As Guid = fieldValue.GUID
                     If dict.ContainsKey(nextCTIGuid) Then
                         Continue For
@@ -347,7 +347,7 @@ Namespace DataLoader.SetManagement
                     firstLoop = False
                 Next
             End If
-            Dim helpLine2 As DirectoryLine = New DirectoryLine(dsAll)
+            Dim helpLine2 As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine = New Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine(dsAll)
             Return helpLine2
         End Function
 #End Region
@@ -511,7 +511,7 @@ Namespace DataLoader.SetManagement
         Friend Function ExecuteScalar(ByVal switchGuid As Guid) As SwitchType
             ' An empty GUID returns IsUndefined without a database round trip.
             If switchGuid = Guid.Empty Then
-                Return SwitchType.IsUndefined
+                Return SwitchType.Unknown
             End If
 
             ' CByte accepts only 0 to 255. A stored value outside that range raises

@@ -65,7 +65,7 @@ namespace Unique.CAIRS.WPF.Areas.Switch
 
             ModelState modelState = new ModelState("StandardSetDevice.LIST.LoadFeatureList");
             modelState.HashTable["StandardSetDevice"] = standardSetDTO;
-            modelState.HashTable["Switch"] = standardSetView.TryGetSwitchDTO(allowFileCacheLoad:false);
+            modelState.HashTable["Switch"] = standardSetView.TryGetSwitchDTO(throwError:false);
             modelState.HashTable["CustomDTOValue"] = uniqueCustom;
             // Registered before the transfer starts so the callback can find it. NewGuid keeps Add
             // from hitting a duplicate key.

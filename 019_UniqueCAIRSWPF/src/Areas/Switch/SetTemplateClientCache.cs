@@ -51,7 +51,7 @@ namespace Unique.CAIRS.WPF.Areas.Switch
       {
          // The cached template is applied 250 ms later rather than during this call.
          await Task.Delay(250);
-         standardSetView.UpdateSetTemplate(setTemplate, shouldDisplayOverwriteNew: true);
+         standardSetView.UpdateSetTemplate(setTemplate, applyToSet: true);
       }
 
       private void AfterTemplateLoaded(object sender, ModelState modelLoad)
@@ -70,7 +70,7 @@ namespace Unique.CAIRS.WPF.Areas.Switch
             // The set may have switched templates while the request was in flight, so the fetched
             // template is applied only if the set still points to it.
             if (standardSetDto.StandardSetTemplateGUID != standardSetModel.DTO.StandardSetTemplateGUID) return;
-            standardSetView.UpdateSetTemplate(setTemplate, shouldDisplayOverwriteNew: true);
+            standardSetView.UpdateSetTemplate(setTemplate, applyToSet: true);
          }
          catch (Exception ex)
          {

@@ -50,6 +50,28 @@ using Unique.Model.OptionSet;
 using Unique.Utilities;
 using Unique.CAIRS.WPF.Areas.Switch;
 using Unique.Framework.Generic;
+using CALTETIXDevice = Unique.DTO.Table.CALTETIXDevice;
+using CALTETIXStation = Unique.DTO.Table.CALTETIXStation;
+using CiscoCertificationAuthorityProxyFunctionInformationGroup = Unique.DTO.Table.CiscoCertificationAuthorityProxyFunctionInformationGroup;
+using CiscoCtiRoutePoint = Unique.DTO.Table.CiscoCtiRoutePoint;
+using CiscoDeviceInformationGroup = Unique.DTO.Table.CiscoDeviceInformationGroup;
+using CiscoDoNotDisturbGroup = Unique.DTO.Table.CiscoDoNotDisturbGroup;
+using CiscoMlppAndConfidentialAccessLevelInformationGroup = Unique.DTO.Table.CiscoMlppAndConfidentialAccessLevelInformationGroup;
+using CiscoPhone = Unique.DTO.Table.CiscoPhone;
+using CiscoProductSpecificConfigurationLayoutGroup = Unique.DTO.Table.CiscoProductSpecificConfigurationLayoutGroup;
+using CiscoProtocolSpecificInformationGroup = Unique.DTO.Table.CiscoProtocolSpecificInformationGroup;
+using StandardSetDevice = Unique.DTO.Table.StandardSetDevice;
+using StandardSetTemplateCALTETIXDevice = Unique.DTO.Table.StandardSetTemplateCALTETIXDevice;
+using StandardSetTemplateCALTETIXStation = Unique.DTO.Table.StandardSetTemplateCALTETIXStation;
+using StandardSetTemplateCiscoCtiPhone = Unique.DTO.Table.StandardSetTemplateCiscoCtiPhone;
+using StandardSetTemplateCiscoPhone = Unique.DTO.Table.StandardSetTemplateCiscoPhone;
+using StandardSetTemplateCiscoPhoneCertificationAuthorityProxy = Unique.DTO.Table.StandardSetTemplateCiscoPhoneCertificationAuthorityProxy;
+using StandardSetTemplateCiscoPhoneDeviceInformationGroup = Unique.DTO.Table.StandardSetTemplateCiscoPhoneDeviceInformationGroup;
+using StandardSetTemplateCiscoPhoneDoNotDisturbGroup = Unique.DTO.Table.StandardSetTemplateCiscoPhoneDoNotDisturbGroup;
+using StandardSetTemplateCiscoPhoneMlppAndConfidentialAccessLevel = Unique.DTO.Table.StandardSetTemplateCiscoPhoneMlppAndConfidentialAccessLevel;
+using StandardSetTemplateCiscoPhoneProductSpecificConfiguration = Unique.DTO.Table.StandardSetTemplateCiscoPhoneProductSpecificConfiguration;
+using StandardSetTemplateCiscoPhoneProtocolSpecificInformationGroup = Unique.DTO.Table.StandardSetTemplateCiscoPhoneProtocolSpecificInformationGroup;
+using SwitchSyncRequest = Unique.DTO.Table.SwitchSyncRequest;
 
 namespace Unique.CAIRS.WPF.Areas.Switch
 {
@@ -903,8 +925,8 @@ namespace Unique.CAIRS.WPF.Areas.Switch
             {
                 switch ((SwitchType)switchDTO.SwitchType)
                 {
-                    case SwitchType.CALTETIX:
-                    case SwitchType.Cisco:
+                    case SwitchType.CALTETIX_3C:
+                    case SwitchType.Unified_Communications_Manager:
                     case SwitchType.Cisco_CTI:
                         DeviceFeaturesCaption = mc_DeviceFeatureCaptionDefault;
                         ShowButtonFeatures = true;

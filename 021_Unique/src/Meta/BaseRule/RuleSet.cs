@@ -8,5 +8,8 @@ namespace Unique.Meta.BaseRule
     {
         /// <summary>The schema (table) key the set was loaded for.</summary>
         public string SchemaKey { get; set; }
+
+        /// <summary>The rules of the table (empty when it has none).</summary>
+        public System.Collections.Generic.List<RuleDefinition> Rules { get; set; } = new System.Collections.Generic.List<RuleDefinition>();
     }
 }

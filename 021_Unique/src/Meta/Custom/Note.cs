@@ -5,6 +5,7 @@ using System;
 using Unique.Meta.Custom;
 using Unique.DTO.Table.Note;
 using Unique.CoreBase.Root.DAOCore;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Framework.Security.Model;
 using System.Reflection;
 using Unique.Meta.DBSchema;

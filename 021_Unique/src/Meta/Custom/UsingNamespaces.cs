@@ -11,3 +11,8 @@ namespace Unique.DataAccess { }
 namespace Unique.spResultSet { }
 namespace Unique.RecordServices { }
 namespace Unique.SPInvoker { }
+// Meta/Custom/Note.cs and NotesCommon.cs:
+namespace Unique.Utilities.Common { }
+namespace Unique.Utilities.DatabaseColumnMapping { }
+namespace Unique.CollectionGuts { }
+namespace Unique.DTO.Table.Audit { }

@@ -27,5 +27,25 @@ namespace Unique.Meta.RecordSystem
         {
             return UnixEpoch.AddSeconds(long.Parse(unixTime));
         }
+    
+
+        /// <summary>
+        /// The short key of a record GUID used in record keys ("Type-encodedId"): its 16 bytes in
+        /// URL-safe base64 ('-' and '_' for '+' and '/') without the "==" padding, 22 characters.
+        /// </summary>
+        public static string GetEncodedId(string recordGuid)
+        {
+            return Convert.ToBase64String(Guid.Parse(recordGuid).ToByteArray()).TrimEnd('=').Replace('+', '-').Replace('/', '_');
+        }
+    
+
+        /// <summary>
+        /// The query builder of the menu's stored report with its search. The user's rights are not
+        /// applied here: each record the report returns is checked on its own (RecordMoveDetails).
+        /// </summary>
+        public static Unique.Meta.Report.ReportBuilder GetReportBuilder(Unique.Meta.Package.MenuData menuData, Unique.Framework.Security.Model.UserPrivileges userPrivs)
+        {
+            return new Unique.Meta.Report.ReportBuilder(Unique.Meta.Report.Generator.ResolveReport(null, menuData.ReportKey), menuData.SearchGroup);
+        }
     }
 }

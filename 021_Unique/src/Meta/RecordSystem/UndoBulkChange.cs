@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using Unique.CoreBase.Root.DAOCore;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table.SystemBulkEdit;
 using Unique.Framework.Security.Model;
 using Unique.Lib.NPoco;

@@ -1,4 +1,5 @@
 using Unique.CoreBase.Root.DAOCore;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table.SystemDataChangeDetail;
 using Unique.Framework.Security.Model;
 using Unique.Lib.NPoco;

@@ -5,3 +5,8 @@ namespace Unique.Cairs.LogDataChange.Model { }
 namespace Unique.Framework.Logging.AutoExceptionReport { }
 // Meta/RecordSystem/RecordMoveDetails.cs:
 namespace Unique.DAL { }
+// Meta/RecordSystem/IncrementRule.cs:
+namespace Unique.Meta.DataAccessObjects { }
+namespace Unique.Meta.Enums { }
+// Meta/RecordSystem/BulkRecordDelete.cs:
+namespace Unique.CoreBase.Root.BusLogicInterface { }

@@ -26,7 +26,7 @@ namespace Unique.Meta.SystemLibrary
     /// one transaction. The rights checked are those of the table's action classes (see
     /// UserHasPermissionToPerformAction).
     /// </summary>
-    public static class RecordLibrary
+    public static partial class RecordLibrary
     {
         /// <summary>
         /// Whether the user may run the action (".INSERT", ".UPDATE", ...) on the table: the right

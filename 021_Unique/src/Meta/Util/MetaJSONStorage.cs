@@ -106,6 +106,42 @@ namespace Unique.Meta.Util
         }
 
         /// <summary>
+        /// Adds the rows of another storage (e.g. one category's export) to this one: its
+        /// SystemMetadataMain rows whose category and key are not listed yet, and its association
+        /// rows not listed yet. includeItem (null: every row) picks the main rows to take; an
+        /// association is then taken only when its parent row in the other storage was picked.
+        /// </summary>
+        public void AppendJsonItemsFromAnotherStorageObj(MetaJSONStorage other, Func<MainDTOBasic, bool> includeItem)
+        {
+            if (other == null) return;
+            if (PrimaryList == null) PrimaryList = new List<MainDTOBasic>();
+            if (AssociationList == null) AssociationList = new List<AssociationDTOBasic>();
+
+            var picked = new List<MainDTOBasic>();
+            if (other.PrimaryList != null)
+            {
+                foreach (MainDTOBasic row in other.PrimaryList)
+                {
+                    if (row == null || (includeItem != null && !includeItem(row))) continue;
+                    picked.Add(row);
+                    if (PrimaryList.Any(mine => mine.MetadataCategory == row.MetadataCategory && string.Equals(mine.MetadataKey, row.MetadataKey, StringComparison.OrdinalIgnoreCase))) continue;
+                    PrimaryList.Add(row);
+                }
+            }
+
+            if (other.AssociationList == null) return;
+            foreach (AssociationDTOBasic assoc in other.AssociationList)
+            {
+                if (assoc == null) continue;
+                if (includeItem != null && !picked.Any(row => row.MetadataCategory == assoc.ParentCategory && string.Equals(row.MetadataKey, assoc.ParentKey, StringComparison.OrdinalIgnoreCase))) continue;
+                bool listed = AssociationList.Any(mine => mine.ParentCategory == assoc.ParentCategory && mine.ChildCategory == assoc.ChildCategory
+                    && string.Equals(mine.ParentKey, assoc.ParentKey, StringComparison.OrdinalIgnoreCase)
+                    && string.Equals(mine.ChildKey, assoc.ChildKey, StringComparison.OrdinalIgnoreCase));
+                if (!listed) AssociationList.Add(assoc);
+            }
+        }
+
+        /// <summary>
         /// A new association row, added to AssociationList when addToList is true.
         /// </summary>
         public AssociationDTOBasic NewAssocDTO(bool addToList)

@@ -8,24 +8,24 @@ namespace Unique.Meta.Def
 		public static List<SystemMetadataCategory> ActiveCategories()
 		{
 			List<SystemMetadataCategory> results = new List<SystemMetadataCategory>();
-			results.Add(SystemMetadataCategory.ROOT);
-			results.Add(SystemMetadataCategory.MENU);
-			results.Add(SystemMetadataCategory.RECORD_TEMPLATE);
-			results.Add(SystemMetadataCategory.DISPLAY);
-			results.Add(SystemMetadataCategory.REPORT);
-			results.Add(SystemMetadataCategory.TRANSLATION);
-			results.Add(SystemMetadataCategory.LIMIT);
+			results.Add(SystemMetadataCategory.DbSchema);
+			results.Add(SystemMetadataCategory.Menu);
+			results.Add(SystemMetadataCategory.RecordTemplate);
+			results.Add(SystemMetadataCategory.Display);
+			results.Add(SystemMetadataCategory.Report);
+			results.Add(SystemMetadataCategory.Translation);
+			results.Add(SystemMetadataCategory.ProfileLimitAssoc);
 			
-			results.Add(SystemMetadataCategory.ENHANCED_REPORT_DELIVERY);
-			results.Add(SystemMetadataCategory.ENHANCED_REPORT_INTEGRATION);
-			results.Add(SystemMetadataCategory.ENHANCED_REPORT_DEFINTION);
-			results.Add(SystemMetadataCategory.RECORD_LAYOUT);
-			results.Add(SystemMetadataCategory.TRIGGER);
-			results.Add(SystemMetadataCategory.DELETE_RENAME_MANIFEST);
-			results.Add(SystemMetadataCategory.CUSTOM_UI);
+			results.Add(SystemMetadataCategory.CustomReportDelivery);
+			results.Add(SystemMetadataCategory.ExternalIntegration);
+			results.Add(SystemMetadataCategory.DropdownReport);
+			results.Add(SystemMetadataCategory.RecordLayout);
+			results.Add(SystemMetadataCategory.DataRule);
+			results.Add(SystemMetadataCategory.SchemaDeleteRenameList);
+			results.Add(SystemMetadataCategory.CustomUILayout);
 			results.Add(SystemMetadataCategory.SETTINGS_MAINTENANCE);
-			results.Add(SystemMetadataCategory.RECORD_LAYOUT_WEB);
-			results.Add(SystemMetadataCategory.ACTION);
+			results.Add(SystemMetadataCategory.CairsWebLayout);
+			results.Add(SystemMetadataCategory.Action);
 
 			return results;
 		}

@@ -8,49 +8,49 @@ namespace Unique.Meta.Def
         {
             switch (category)
             {
-                case (byte)SystemMetadataCategory.NONE:
+                case (byte)SystemMetadataCategory.Undefined:
                     return "";
-                case (byte)SystemMetadataCategory.ROOT:
+                case (byte)SystemMetadataCategory.DbSchema:
                     return "Unique.Meta.DBSchema.RootDefinition, Unique.CUtil";
-                case (byte)SystemMetadataCategory.MENU:
+                case (byte)SystemMetadataCategory.Menu:
                     return "Unique.Meta.Menu.StandardMenuItem, Unique.CUtil";
-                case (byte)SystemMetadataCategory.RECORD_TEMPLATE:
+                case (byte)SystemMetadataCategory.RecordTemplate:
                     return "Unique.Meta.Record.RecordTemplate, Unique.CUtil";
-                case (byte)SystemMetadataCategory.DISPLAY:
+                case (byte)SystemMetadataCategory.Display:
                     return "Unique.Meta.Display.Standard, Unique.CUtil";
-                case (byte)SystemMetadataCategory.REPORT:
+                case (byte)SystemMetadataCategory.Report:
                     return "Unique.Meta.Report.Report, Unique.CUtil";
-                case (byte)SystemMetadataCategory.TRANSLATION:
+                case (byte)SystemMetadataCategory.Translation:
                     return "Unique.Meta.DBSchema.FieldTranslation, Unique.CUtil";
-                case (byte)SystemMetadataCategory.LIMIT:
+                case (byte)SystemMetadataCategory.ProfileLimitAssoc:
                     return "Unique.Meta.Security.LimitByMetadata, Unique.CUtil";
                 case (byte)SystemMetadataCategory.LDCONFIG:
                     return "";
-                case (byte)SystemMetadataCategory.ENHANCED_REPORT_DELIVERY:
+                case (byte)SystemMetadataCategory.CustomReportDelivery:
                     return "Unique.Meta.Report.CustomReportDelivery, Unique.CUtil";
-                case (byte)SystemMetadataCategory.ENHANCED_REPORT_INTEGRATION:
+                case (byte)SystemMetadataCategory.ExternalIntegration:
                     return "Unique.Meta.Report.ExternalReportIntegration, Unique.CUtil";
-                case (byte)SystemMetadataCategory.ENHANCED_REPORT_DEFINTION:
+                case (byte)SystemMetadataCategory.DropdownReport:
                     return "Unique.Meta.Report.Report, Unique.CUtil";
-                case (byte)SystemMetadataCategory.RECORD_LAYOUT:
+                case (byte)SystemMetadataCategory.RecordLayout:
                     return "Unique.Meta.Record.Layout, Unique.CUtil";
                 case (byte)SystemMetadataCategory.FILE_MAINTENACE:
                     return "";
-                case (byte)SystemMetadataCategory.TRIGGER:
+                case (byte)SystemMetadataCategory.DataRule:
                     return "Unique.Meta.BaseRule.RuleDefinition, Unique.CUtil";
-                case (byte)SystemMetadataCategory.DELETE_RENAME_MANIFEST:
+                case (byte)SystemMetadataCategory.SchemaDeleteRenameList:
                     return "Unique.Meta.DBSchema.SchemaDeleteRenameList, Unique.CUtil";
-                case (byte)SystemMetadataCategory.CUSTOM_UI:
+                case (byte)SystemMetadataCategory.CustomUILayout:
                     return "Unique.Meta.Record.CustomUILayout, Unique.CUtil";
                 case (byte)SystemMetadataCategory.SETTINGS_MAINTENANCE:
                     return "";
-                case (byte)SystemMetadataCategory.RECORD_LAYOUT_WEB:
+                case (byte)SystemMetadataCategory.CairsWebLayout:
                     return "Unique.Meta.Record.CairsWebLayout, Unique.CUtil";
                 case (byte)SystemMetadataCategory.WALLY_TRANSLATION:
                     return "";
                 case (byte)SystemMetadataCategory.INTERFACE_SCHEDULE:
                     return "";
-                case (byte)SystemMetadataCategory.ACTION:
+                case (byte)SystemMetadataCategory.Action:
                     return "Unique.Meta.Action.ActionMetadata, Unique.CUtil";
                 case (byte)SystemMetadataCategory.RECORD_TYPE:
                     return "";
@@ -60,7 +60,7 @@ namespace Unique.Meta.Def
                     return "";
                 case (byte)SystemMetadataCategory.DOCUMENT_LAYOUT:
                     return "";
-                case (byte)SystemMetadataCategory.RECORD_LAYOUT_CAIRS_7:
+                case (byte)SystemMetadataCategory.Cairs7RecordLayout:
                     return "Unique.Meta.Record.Cairs7RecordLayout, Unique.CUtil";
                 case (byte)SystemMetadataCategory.UNCATEGORIZED:
                     return "";

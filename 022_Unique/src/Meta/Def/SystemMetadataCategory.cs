@@ -147,6 +147,22 @@ namespace Unique.Meta.Def
         LayoutModule = 28,
 
         /// <summary>
+        /// Categories the metadata type list (MetadataCategory) and the export's category list
+        /// (EnumList) name and that have no stored category above; no value is shown for them
+        /// anywhere, so they take the next free ones. No metadata item class belongs to them.
+        /// </summary>
+        LDCONFIG = 29,
+        FILE_MAINTENACE = 30,
+        SETTINGS_MAINTENANCE = 31,
+        WALLY_TRANSLATION = 32,
+        INTERFACE_SCHEDULE = 33,
+        RECORD_TYPE = 34,
+        EMAIL_SIGNATURE = 35,
+        RECORD_FORM_PROPERTY = 36,
+        DOCUMENT_LAYOUT = 37,
+        UNCATEGORIZED = 38,
+
+        /// <summary>
         /// Other names of the categories above.
         /// </summary>
         Datadictionary = DbSchema,
@@ -179,6 +195,9 @@ namespace Unique.Meta.Def
         // The pane reports a record layout exports (019 RecordLayoutManager), as the report menu
         // lists a layout's pane reports.
         RecordActivity = LayoutModule,
+        // The data sources of the report builder that 013's note conversion repoints (the global
+        // reports, stored as Report items by 018 GlobalCustomReport).
+        BuilderDataSources = Report,
 
         Unknown = 255
     }

@@ -18,7 +18,7 @@ Namespace Helpers.DAOCore.Billing
 		Public Property TypeOfServiceGuid As Guid
 		Public Property OneTimeCost As Decimal Implements IEquipmentServiceAssignedItemForBilling.OneTimeCost
 		Public Property RecurringCost As Decimal Implements IEquipmentServiceAssignedItemForBilling.RecurringCost
-		Public Property BilledAssignmentGuid As Guid
+		Public Property BilledAssignmentGuid As Guid Implements IEquipmentServiceAssignedItemForBilling.BilledAssignmentGuid
 		Public Property ZeroCostBillingPolicy As EquipmentServiceType.ZeroCostBillingPolicy
 		Public Property ImportedChargeBillingPolicy As EquipmentServiceType.ImportedChargeBillingPolicy
 		Public Property SystemChargeBillingPolicy As EquipmentServiceType.ImportedChargeBillingPolicy

@@ -446,7 +446,7 @@ Public Class BillableItemAssignedList
       End Set
     End Property
 
-    Public Property BilledAssignmentGuid As Guid
+    Public Property BilledAssignmentGuid As Guid Implements DAOCore.Billing.IEquipmentServiceAssignedItemForBilling.BilledAssignmentGuid
       Get
         Return CType(m_drCurrent(m_pos.PosBilledAssignmentGUID), Guid)
       End Get

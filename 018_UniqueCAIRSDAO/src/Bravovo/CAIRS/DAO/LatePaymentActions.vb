@@ -86,10 +86,10 @@ Public Class LatePaymentActions
 
                 For Each onyAccount In listAccounts
                     log.IncrementRecordNumber()
-                    log.UpdateMessage("Processing account, " & onyAccount.AccountNumber, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
+                    log.UpdateMessage("Processing account, " & onyAccount.AccountNumber, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
                     helpManager.ProcessAccount(onyAccount)
                 Next
-                log.UpdateMessage("All accounts processed.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
+                log.UpdateMessage("All accounts processed.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
             End Using
         End Using
     End Sub
@@ -105,7 +105,7 @@ Public Class LatePaymentActions
         End If
 
         Dim intDaysColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Days_Past_Due)).Ordinal
-        Dim intActionColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentAction)).Ordinal
+        Dim intActionColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Action)).Ordinal
 
         Dim docLatePayment As New Document.LatePayment
         Dim schAccountOverdue As Schema.View.AccountOverdueBalance = docLatePayment.FieldAccount.SchAccount
@@ -117,11 +117,11 @@ Public Class LatePaymentActions
 
         Dim helpDao As New DAOHelper
         Dim schLastAction As New Schema.View.AccountLastOverdueActionDetail
-        Dim fnLastOverdueActionGuid As String = schLastAction.Fn(Schema.View.AccountLastOverdueActionDetail.Fields.LastOverdueActionGUID)
+        Dim fnLastOverdueActionGuid As String = schLastAction.Fn(Schema.View.AccountLastOverdueActionDetail.Fields.GUID)
 
         Dim intDaysPastDueColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.Days_Past_Due)).Ordinal
 
-        Dim intAcctGuidColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.AccountGUID)).Ordinal
+        Dim intAcctGuidColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.GUID)).Ordinal
         Dim intAcctNumColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.Account_Number)).Ordinal
 
         Using log As New Common.Helpers.DAOCore.Log.ServiceLogHelper(p_modelState, dt.Rows.Count, True)
@@ -133,7 +133,7 @@ Public Class LatePaymentActions
                 ' The scalar is converted to an integer and compared with DaysPastDue thresholds,
                 ' so it holds the day threshold of the last action taken. DBNull means no action
                 ' has been taken yet and becomes 0.
-                Dim scalar As Object = helpDao.ExecuteScalarByRecord(schLastAction.ViewName, fnLastOverdueActionGuid, guidAcct)
+                Dim scalar As Object = ExecuteScalarByRecord(helpDao, schLastAction.ViewName, fnLastOverdueActionGuid, guidAcct)
                 Dim intLastAction As Integer = 0
 
                 If Not scalar Is DBNull.Value Then
@@ -147,11 +147,11 @@ Public Class LatePaymentActions
 
                 ' At BasicInfo, one line is written per account. At other levels the prefix gains
                 ' ": " so the step messages below read as "Processing account, X: step".
-                If log.NotificationLevel = Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo Then
-                    log.UpdateMessage(logMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.BasicInfo)
+                If log.NotificationLevel = Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal Then
+                    log.UpdateMessage(logMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
                 Else
                     logMessage = logMessage & ": "
-                    log.UpdateMessage(logMessage & "Checking days past due.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                    log.UpdateMessage(logMessage & "Checking days past due.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
                 End If
 
                 '   See if there is an action to be taken
@@ -165,7 +165,7 @@ Public Class LatePaymentActions
                 '   Set the account into the document
                 docLatePayment.FieldAccount.RelatedDataRow = drAccount
 
-                log.UpdateMessage(logMessage & "Checking account ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                log.UpdateMessage(logMessage & "Checking account ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
 
                 '   Load the account's owning individual
                 '
@@ -173,11 +173,11 @@ Public Class LatePaymentActions
                 Dim schConList As New Schema.View.AccountConsolidatedList
                 ' A row in the consolidated list means the account belongs to an individual. That
                 ' individual and their commanding officer are loaded before any step is chosen.
-                Dim dtCon As DataTable = DoSelectWithoutDisplay(schConList.ViewName, New Search.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.AccountGuid), "=", guidAcct, DbType.Guid))
+                Dim dtCon As DataTable = DoSelectWithoutDisplay(schConList.ViewName, New Search.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.GUID), "=", guidAcct, DbType.Guid))
 
                 If Not ADOMod.IsDataTableWithRows(dtCon) Then
                     '   The account is NOT consolidated.  Get the ACTION for days past due.
-                    Dim drLatesForAccount As DataRow() = dtLateActions.Select(schLates.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentAction) & " = " & Common.Schema.LatePaymentActions.Action.AssignAccount)
+                    Dim drLatesForAccount As DataRow() = dtLateActions.Select(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Action) & " = " & Common.Schema.LatePaymentActions.Action.AssignAccount)
 
                     ' Unconsolidated accounts run every AssignAccount action regardless of days
                     ' past due, then move on to the next account.
@@ -189,25 +189,25 @@ Public Class LatePaymentActions
                 Else
                     '   The account is consolidated.  Get the individual guid
                     Dim drConsol As DataRow = dtCon.Rows(0)
-                    Dim guidSubscriber As Guid = GuidHelper.ObjectToGuid(drConsol.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.IndividualGUID)))
+                    Dim guidSubscriber As Guid = GuidHelper.ObjectToGuid(drConsol.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.SubscriberGUID)))
                     If guidSubscriber = Guid.Empty Then
                         '   This should never really happen, but just in case...
                         Continue For
                     End If
 
                     '   Load the individual's information
-                    log.UpdateMessage(logMessage & "Loading related subscriber record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                    log.UpdateMessage(logMessage & "Loading related subscriber record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
                     Dim schSubMain As Schema.SubscriberMain = docLatePayment.FieldSubcriber.SchSubcriber
                     Dim dtSub As DataTable = DoSelectWithoutDisplay(schSubMain.TableName, New Search.Item(schSubMain.Fn(Schema.SubscriberMain.Fields.GUID), "=", guidSubscriber, DbType.Guid))
                     ' The subscriber row must exist. Rows(0) throws on an empty table and ends the
                     ' whole run.
                     docLatePayment.FieldSubcriber.RelatedDataRow = dtSub.Rows(0)
 
-                    log.UpdateMessage(logMessage & "Loading commanding officer record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                    log.UpdateMessage(logMessage & "Loading commanding officer record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
                     Dim schResolvedOfficer As New Schema.View.SubCommandingOfficerResolved
                     ' When the resolved view gives no officer, the officer row is not reloaded
                     ' here.
-                    Dim guidOfficer As Guid = GuidHelper.ObjectToGuid(helpDao.ExecuteScalarByRecord(schResolvedOfficer.ViewName, schResolvedOfficer.FnAdditional(Schema.View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficer), guidSubscriber, schResolvedOfficer.Fn(Schema.SubscriberMain.Fields.GUID)))
+                    Dim guidOfficer As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(helpDao, schResolvedOfficer.ViewName, schResolvedOfficer.FnAdditional(Schema.View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficer), guidSubscriber, schResolvedOfficer.Fn(Schema.SubscriberMain.Fields.GUID)))
 
                     '   Load the individusl's commanding officer
                     If guidOfficer <> Guid.Empty Then
@@ -222,7 +222,7 @@ Public Class LatePaymentActions
 
                     If intLastAction > 0 And intDaysPastDue = 0 Then
                         '   The status needs to be set back to current.
-                        log.UpdateMessage(logMessage & "Setting status to current.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                        log.UpdateMessage(logMessage & "Setting status to current.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
 
                         '   Resolve this account
                         Dim drLateNotice As DataRow = Nothing
@@ -268,7 +268,7 @@ Public Class LatePaymentActions
                             End If
 
                             If intLateDays > 0 AndAlso intLateDays > intLastAction Then
-                                log.UpdateMessage(logMessage & "Setting next overdue status.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.MoreDetail)
+                                log.UpdateMessage(logMessage & "Setting next overdue status.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
                                 '   Perform the action here
                                 ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLatesActions, schLates)
                                 Exit For
@@ -300,9 +300,9 @@ Public Class LatePaymentActions
         Dim drHistory As DataRow = dtHistory.NewRow
         drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.GUID)) = Guid.NewGuid
         ' Now() records local server time.
-        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.DateLatePaymentActioned)) = Now()
+        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.Action_Date)) = Now()
         drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID)) = acctGuid
-        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.LatePaymentGUID)) = guidActionId
+        drHistory(schHistory.Fn(Common.Schema.LatePaymentActionHistory.Fields.LatePaymentActionGUID)) = guidActionId
         dtHistory.Rows.Add(drHistory)
 
         DoUpdateWithoutDisplay(dtHistory)
@@ -315,7 +315,7 @@ Public Class LatePaymentActions
         ' which has fixed text below.
         Dim guidForSubscriber As Guid = GuidHelper.ObjectToGuid(drLate(schLateActions.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentEMailNoticeSubscriber)))
         Dim guidForCommandingOfficer As Guid = GuidHelper.ObjectToGuid(drLate(schLateActions.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentEMailNoticeCommandingOfficer)))
-        Dim intActionCode As Common.Schema.LatePaymentActions.Action = CByte(drLate(schLateActions.Fn(Common.Schema.LatePaymentActions.Fields.LatePaymentAction)))
+        Dim intActionCode As Common.Schema.LatePaymentActions.Action = CByte(drLate(schLateActions.Fn(Common.Schema.LatePaymentActions.Fields.Action)))
 
         '   Send the subscriber counterpart
         ManageOverdueAccounts_PerformLatePaymentAction__EmailDocument(guidForSubscriber, docLatePayment, False, drLate, schLateActions, intActionCode, acctGuid)
@@ -327,7 +327,7 @@ Public Class LatePaymentActions
         Select Case intActionCode
             ' CreateWorkOrder always tries to open a work order. SetAccountInactive opens one only
             ' when a template is set.
-            Case Common.Schema.LatePaymentActions.Action.CreateWorkOrder
+            Case Common.Schema.LatePaymentActions.Action.Work_Order_Generated
                 ManageOverdueAccounts__GenerateWorkOrder(acctGuid, docLatePayment, drLate, schLateActions, intActionCode)
             Case Common.Schema.LatePaymentActions.Action.SetAccountInactive
                 ManageOverdueAccounts__GenerateWorkOrder(acctGuid, docLatePayment, drLate, schLateActions, intActionCode)
@@ -436,10 +436,10 @@ Public Class LatePaymentActions
         '   Load delivery preferences
         Dim helpBilling As Common.Helpers.Billing.BillsByDeliveryMethod = Nothing
         Dim schBillsView As New Schema.View.BillsByDeliveryMethod
-        Dim searchItem As Search.Item = New Search.Item(schBillsView.Fn(Common.Schema.View.BillsByDeliveryMethod.Fields.AccountGUID), "=", acctGuid, DbType.Guid)
+        Dim searchItem As Search.Item = New Search.Item(schBillsView.Fn(Common.Schema.View.BillsByDeliveryMethod.Fields.GUID), "=", acctGuid, DbType.Guid)
         ' The rows are sorted newest bill first, so the preferences come from the most recent bill
         ' only.
-        Dim dtBilling As DataTable = Me.DoSelectWithoutDisplay(schBillsView.ViewName, searchItem, False, " ORDER BY " & schBillsView.Fn(Common.Schema.View.BillsByDeliveryMethod.Fields.BillDate) & " DESC", 1)
+        Dim dtBilling As DataTable = Me.DoSelectWithoutDisplay(schBillsView.ViewName, searchItem, False, " ORDER BY " & schBillsView.Fn(Common.Schema.View.BillsByDeliveryMethod.Fields.Billed_Date) & " DESC", 1)
 
         If ADOMod.IsDataTableWithRows(dtBilling) Then
             helpBilling = New Common.Helpers.Billing.BillsByDeliveryMethod(dtBilling.Rows(0))
@@ -508,9 +508,9 @@ Public Class LatePaymentActions
                     '   Get the payment actions here
                     Dim schHistorical As New Schema.View.AccountLatePaymentHistory
                     Dim modelHistory As New Utilities.ModelState("")
-                    modelHistory.HashTable.Item(Schema.Shared.Fields.GUID.ToString) = acctGuid
+                    modelHistory.HashTable.Item(Schema.LatePaymentActionHistory.Fields.GUID.ToString) = acctGuid
                     ' The history is ordered newest first. The filter below depends on that order.
-                    Me.DoList(modelHistory, "LatePaymentHistory.List", schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID), " ORDER BY " & schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.DateLatePaymentActioned) & " DESC ")
+                    Me.DoList(modelHistory, "LatePaymentHistory.List", schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID), " ORDER BY " & schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.Action_Date) & " DESC ")
                     Dim dsHistory As DataSet = DirectCast(modelHistory.HashTable.Item("DataSet"), DataSet)
                     If ADOMod.IsDatasetWithRows(dsHistory) = True Then
                         Dim dtHist As DataTable = dsHistory.Tables(0)
@@ -518,7 +518,7 @@ Public Class LatePaymentActions
                         ' onward, that row and every older row are removed. Example, newest to
                         ' oldest: A, B, (null), C. Only A and B remain.
                         Dim filterOut As Boolean = False
-                        Dim colIndexRescindKey As Integer = dtHist.Columns(schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.LatePaymentGUID)).Ordinal
+                        Dim colIndexRescindKey As Integer = dtHist.Columns(schHistorical.Fn(Common.Schema.LatePaymentActionHistory.Fields.LatePaymentActionGUID)).Ordinal
                         For Each drHist As DataRow In dtHist.Rows
                             If drHist.IsNull(colIndexRescindKey) Then
                                 filterOut = True
@@ -605,7 +605,7 @@ Public Class LatePaymentActions
     Private Function ManageOverdueAccounts_PerformLatePaymentAction__EmailDocument_GetSubject(docGuid As Guid) As String
         '   Email reader
         Dim schEmail As New Schema.LatePaymentNoticeMain
-        Dim dtEmail As DataTable = DoSelectWithoutDisplay(schEmail.TableName, New Search.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.LatePaymentNoticeID), "=", docGuid, DbType.Guid))
+        Dim dtEmail As DataTable = DoSelectWithoutDisplay(schEmail.TableName, New Search.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.GUID), "=", docGuid, DbType.Guid))
         ' The notice row must exist. Rows(0) throws when the guid matches no row.
         Dim drEmail As DataRow = dtEmail.Rows(0)
         Dim emailSubject As String = Utilities.StringManip.ObjectToCStr(drEmail.Item(schEmail.Fn(Common.Schema.LatePaymentNoticeMain.Fields.Email_Subject)))
@@ -624,7 +624,7 @@ Public Class LatePaymentActions
         Dim schBody As New Schema.LatePaymentNoticeBody
         ' The body is looked up by notice id. A missing row gives whatever ObjectToCStr returns
         ' for the scalar.
-        Return Utilities.StringManip.ObjectToCStr(helpDao.ExecuteScalarByRecord(schBody.TableName, schBody.Fn(Common.Schema.LatePaymentNoticeBody.Fields.LatePaymentNoticeDocumentText), docGuid, schBody.Fn(Common.Schema.LatePaymentNoticeBody.Fields.LatePaymentNoticeId)))
+        Return Utilities.StringManip.ObjectToCStr(ExecuteScalarByRecord(helpDao, schBody.TableName, schBody.Fn(Common.Schema.LatePaymentNoticeBody.Fields.DocumentBodyHTML), docGuid, schBody.Fn(Common.Schema.LatePaymentNoticeBody.Fields.NoticeTemplateGUID)))
     End Function
 
 #Region "Delivery Class"

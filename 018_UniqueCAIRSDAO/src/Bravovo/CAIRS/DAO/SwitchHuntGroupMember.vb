@@ -110,11 +110,11 @@ Namespace Global.Unique.CAIRS.DAO
 				' loop goes on with the next.
 				Try
 					Select Case CType(p_row.Item("Record_State"), Integer)
-						Case Common.Schema.SwitchSyncProject.SyncRecordState.NotInCAIRS
+						Case DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS
 							DoNotInCAIRS(p_row)
-						Case Common.Schema.SwitchSyncProject.SyncRecordState.NotInSwitch
+						Case DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch
 							DoNotInSwitch(p_row)
-						Case Common.Schema.SwitchSyncProject.SyncRecordState.OutOfSync
+						Case DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync
 							DoOutOfSync(p_row)
 					End Select
 

@@ -67,6 +67,10 @@ namespace Unique.DTO.Table.BilledAssignment
 		VorNDir = 58,
 		ConnectCharge = 59,
 		Switch = 60,
+		// Named by 018 VendorMediaImportProjectFile (vendor media item kinds); no stored value shown anywhere: the next free values.
+		BillingID = 61,
+		Corporate_Card = 62,
+		CalCard = 63,
 		Undefined = 255, // Under condition that it was deleted, but needs a base value
 	}
 }

@@ -9,5 +9,9 @@ namespace Unique.DTO.Table.BillingAccount
 		Suspended = 1,
 		Closed = 2,
 		Reopened = 3,
+		// Named by 018 AccountStatusManagement (status changes); no stored value shown anywhere: the next free values.
+		Initalize = 4,
+		MoveOut = 5,
+		Deleted = 6,
 	}
 }

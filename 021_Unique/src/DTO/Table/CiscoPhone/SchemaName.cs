@@ -43,5 +43,45 @@ namespace Unique.DTO.Table.CiscoPhone
 		{
 			return includeTableName ? TableName + ".GatewayMemberGuid" : "GatewayMemberGuid";
 		}
+		public string FnPhoneModelGUID(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".PhoneModelGUID" : "PhoneModelGUID";
+		}
+		public string FnPhoneTemplateGUID(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".PhoneTemplateGUID" : "PhoneTemplateGUID";
+		}
+		public string FnCUCMMiscellaneous1(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".CUCM_Miscellaneous_1" : "CUCM_Miscellaneous_1";
+		}
+		public string FnCUCMMiscellaneous2(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".CUCM_Miscellaneous_2" : "CUCM_Miscellaneous_2";
+		}
+		public string FnCUCMMiscellaneous3(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".CUCM_Miscellaneous_3" : "CUCM_Miscellaneous_3";
+		}
+		public string FnCUCMMiscellaneous4(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".CUCM_Miscellaneous_4" : "CUCM_Miscellaneous_4";
+		}
+		public string FnCUCMMiscellaneous5(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".CUCM_Miscellaneous_5" : "CUCM_Miscellaneous_5";
+		}
+		public string FnDeviceClass(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".Device_Class" : "Device_Class";
+		}
+		public string FnDevicePool(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".Device_Pool" : "Device_Pool";
+		}
+		public string FnProtocol(bool includeTableName = false)
+		{
+			return includeTableName ? TableName + ".Protocol" : "Protocol";
+		}
 	}
 }

@@ -10,5 +10,10 @@ namespace Unique.DTO.Table.NetworkDevicePort
 		Access = 2,
 		Mixed = 3,
 		Patch = 4,
+		// Named by 019 FrmAddPortRange (the port modes a new range can take); no stored value is
+		// shown anywhere: the next free values.
+		DropNetwork = 5,
+		Remote = 6,
+		NotUsed = 7,
 	}
 }

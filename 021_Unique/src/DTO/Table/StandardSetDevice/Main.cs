@@ -14,7 +14,7 @@ namespace Unique.DTO.Table.StandardSetDevice
     [Unique.Lib.NPoco.TableName("StandardSetDevice")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
-    public class DTOBasic : ISwitchGUIDField, IDTOBase
+    public class DTOBasic : ISwitchGUIDField, IDTOBase, GUIDField
     {
         /// <summary>
         /// Returns a shallow copy of this DTO

@@ -86,6 +86,17 @@ namespace Unique.DTO.Table.Switch
 		TX								= 29,
 		SoftSwitch						= 30,
 		CS2000							= 31,
-		CiscoVG248						= 32
+		CiscoVG248						= 32,
+		// Named by 019 StandardSetViewModel (feature captions by switch type) and 001 Frm_SwitchMain;
+		// no stored value shown anywhere: the next free values.
+		Cisco_CTI						= 33,
+		Cisco_EndUser					= 34,
+		Mitel							= 35,
+		// Named by 018 switch sync (ConfiguredSetDataSyncCommon, DirectoryLine, SwitchSync); no stored value shown anywhere: the next free values.
+		C2000							= 36,
+		CS1000_MPB						= 37,
+		CS2100_CEBus					= 38,
+		IP_SAX							= 39,
+		SDMS_5E_AutoCut_x70				= 40
 	}
 }

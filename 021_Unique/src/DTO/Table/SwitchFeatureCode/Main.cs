@@ -20,5 +20,11 @@ namespace Unique.DTO.Table.SwitchFeatureCode
 		IP							= 3,
 		Key							= 4,
 		User_Feature				= 5,
+		// Named by 018 DataLoader SetLoader (feature category of a set type category); no stored value shown anywhere: the next free values.
+		SetButtonUse				= 6,
+		SetLRU						= 7,
+		SetBFTNUse					= 8,
+		SetHWOptions				= 9,
+		None						= 10,
 	}
 }

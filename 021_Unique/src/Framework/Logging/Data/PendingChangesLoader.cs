@@ -15,6 +15,7 @@ using Unique.Meta.DBSchema;
 using Unique.Utilities;
 using Unique.Utilities.Search;
 using DTOBasic = Unique.DTO.Table.SystemRecordReference.DTOBasic;
+using DAODataCommand = Unique.CoreBase.Root.DAOCore.DAODataCommand;
 
 namespace Unique.Framework.Logging.Data
 {

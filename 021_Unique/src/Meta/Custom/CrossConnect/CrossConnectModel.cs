@@ -36,6 +36,27 @@ namespace Unique.Meta.Custom.CrossConnect
         }
     }
 
+    /// <summary>
+    /// One terminal and connection a new cross connection can go to, as FetchCrossTerminalOptionsPack
+    /// searches them (by connection, building and terminal name); CreateConnectionPack carries the
+    /// option chosen.
+    /// </summary>
+    public class CrossTerminalOption
+    {
+        public System.Guid CrossTerminalGUID { get; set; }
+        public System.Guid TerminalGUID { get; set; }
+        public System.Guid ConnectionGroupGUID { get; set; }
+
+        public string Terminal_Name { get; set; }
+        public string Building_Name { get; set; }
+        public string Connection_Name { get; set; }
+        public bool Multiple_Channel { get; set; }
+
+        public CrossTerminalOption()
+        {
+        }
+    }
+
     public class PairInfo
     {
         public System.Guid GUID { get; set; }

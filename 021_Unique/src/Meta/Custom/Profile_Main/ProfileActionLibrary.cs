@@ -15,6 +15,7 @@ using Unique.Meta.Note;
 using System.Linq;
 using Unique.Lib.IO;
 using Unique.Lib.Model;
+using Unique.Lib.Model.Global;
 using Unique.Lib.Threads;
 using Unique.Lib.Thread;
 using Unique.Lib.Email;

@@ -9,6 +9,10 @@ using Unique.Utilities.DTO.Reflection;
 
 namespace Unique.SwitchAPI.CALTETIX.Query
 {
+	using CALTETIXStation = Unique.DTO.Table.CALTETIXStation;
+	using StandardSetCALTETIXStationAssoc = Unique.DTO.Table.StandardSetCALTETIXStationAssoc;
+	using SwitchSyncRequest = Unique.DTO.Table.SwitchSyncRequest;
+	using SwitchSyncHistory = Unique.DTO.Table.SwitchSyncHistory;
 	/// <summary>
 	/// CALTETIX station with its standard set association
 	/// </summary>

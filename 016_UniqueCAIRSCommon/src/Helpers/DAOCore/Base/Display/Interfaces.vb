@@ -115,6 +115,7 @@ Namespace Helpers.DAOCore.Billing
 		Property Quantity() As Decimal
 		Property OneTimeCost() As Decimal
 		Property RecurringCost() As Decimal
+		Property BilledAssignmentGuid() As Guid
 	End Interface
 
 End Namespace

@@ -10,6 +10,7 @@ using Unique.Base.Utility;
 
 namespace Unique.Framework.StandardSets.Sync.Cisco
 {
+    using StandardDirectory = Unique.Lib.Model.Display.StandardDirectory;
     /// <summary>
     /// Groups one directory number's link: its CiscoDirectory, the StandardDirectory, the
     /// association record joining them, and the button number.

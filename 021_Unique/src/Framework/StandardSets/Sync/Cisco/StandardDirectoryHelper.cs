@@ -7,6 +7,7 @@ using Unique.SwitchAPI.Cisco;
 
 namespace Unique.Framework.StandardSets.Sync.Cisco
 {
+    using StandardDirectory = Unique.Lib.Model.Display.StandardDirectory;
     /// <summary>
     /// Loads the standard directories and associations for this switch once, then keeps both caches
     /// current as new records are inserted.

@@ -5,7 +5,6 @@ using System.Web.Services;
 using System.Web.Services.Protocols;
 using System.Xml.Serialization;
 
-using Unique.Base;
 
 namespace Unique.SwitchAPI.Cisco.APIProxy.Version10
 {
@@ -142,6 +141,6 @@ namespace Unique.SwitchAPI.Cisco.APIProxy.Version10
 		/// The wrapper name differs from the proxy method: this calls getGateway, with the request
 		/// type from AXLAPIShared.
 		/// </summary>
-		public GetGatewayRes getGatewayUnitData(AXLAPIShared.GetGatewayReq getGatewayUnitData1) { return API.getGateway(getGatewayUnitData1); }
+		public GetGatewayRes getGatewayUnitData(GetGatewayReq getGatewayUnitData1) { return API.getGateway(getGatewayUnitData1); }
 	}
 }

@@ -7,6 +7,7 @@ using Unique.SwitchAPI.CALTETIX.APIProxy;
 using Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase;
 using Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv91;
 using Unique.Utilities;
+using CALTETIXStationLineParameter = Unique.DTO.Table.CALTETIXStationLineParameter;
 
 namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile.CALTETIXData
 {

@@ -1,4 +1,5 @@
 namespace Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv85 {
+    using APIv91;
     using System.Xml.Serialization;
     using System;
     using System.Diagnostics;

@@ -1,4 +1,5 @@
 namespace Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv85 {
+    using APIv91;
     
     
     /// <remarks/>

@@ -1,4 +1,5 @@
 namespace Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv91 {
+    using APIv85;
     using System.Diagnostics;
     using System.Xml.Serialization;
     using System;
