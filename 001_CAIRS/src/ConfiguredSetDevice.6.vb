@@ -541,7 +541,7 @@ Partial Public Class ConfiguredSetDevice
             Case Unique.CAIRS.Common.Schema.SetType.CategoryType.Digital
                 ConvertToDigital()
 
-            Case Unique.CAIRS.Common.Schema.SetType.CategoryType.Voip
+            Case Unique.CAIRS.Common.Schema.SetType.CategoryType.IP
                 ConvertToIP()
 
             Case Unique.CAIRS.Common.Schema.SetType.CategoryType.ISDN_FIR, Unique.CAIRS.Common.Schema.SetType.CategoryType.ISDN_PRI

@@ -653,7 +653,7 @@ Imports Unique.Utilities
     End Function
 
 
-    Public Function LimitBySiteAddSearch(ByVal tableName As String, ByVal fnSiteGUID As String, ByVal includeNullInSearch As Boolean) As Utilities.Search.Group
+    Public Function LimitBySiteAddSearch(ByVal tableName As String, ByVal fnSiteGUID As String, Optional ByVal includeNullInSearch As Boolean = False) As Utilities.Search.Group
         Return GenericLimitByAddSearch(SiteIDList, tableName, fnSiteGUID, includeNullInSearch)
     End Function
 

@@ -185,7 +185,7 @@ Public Class SwitchSyncRecurrenceMain
         cmmYearly.AddSQLExpression(yearlyTableSchema.Fn(Schema.SwitchSyncYearly.Fields.RequestMainGUID), "=", recurrenceId, DbType.Guid)
         ds.Tables.Add(DAO.FillDataTable(cmmYearly.BuildDbCommand, yearlyTableSchema.TableName, False, False))
 
-        p_modelState.HashTable.Add(DAO.DataObjName, ds)
+        p_modelState.HashTable.Add(CoreBase.DataModelKey.Data.DataSet, ds)
     End Sub
     Protected Overrides Sub DoList(p_modelState As Unique.Utilities.ModelState)
         Dim DAO As New DAOHelper
@@ -324,9 +324,9 @@ Class SyncProjectSearchGroups
 
         Dim rowExceptionGrp As New Group(SearchOperator.[OR])
 
-        rowExceptionGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRowException.ToString(),
+        rowExceptionGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Status.ToString(),
                                                  " NOT LIKE ", "%EXCEPTION%", DbType.String))
-        rowExceptionGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncRowException.ToString(),
+        rowExceptionGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.Status.ToString(),
                                                  " IS ", DBNull.Value, DbType.String))
 
         searchGrp.AddGroupToSearch(rowExceptionGrp)
@@ -346,7 +346,7 @@ Class SyncProjectSearchGroups
                      DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Exception, DbType.Int32))
 
         searchGrp.AddItemToSearch(
-            New Item(Schema.SwitchSyncCommonFields.SyncRowException.ToString(), " LIKE ", "%EXCEPTION%", DbType.String))
+            New Item(Schema.SwitchSyncCommonFields.Status.ToString(), " LIKE ", "%EXCEPTION%", DbType.String))
 
         Return searchGrp
     End Function
@@ -362,7 +362,7 @@ Class SyncProjectSearchGroups
 
     Private Function GetBaseGroup() As Group
         Dim searchGrp As New Group(SearchOperator.[AND])
-        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SwitchSyncProjectRecGuid.ToString(),
+        searchGrp.AddItemToSearch(New Item(Schema.SwitchSyncCommonFields.SyncProjectGUID.ToString(),
                                            "=", m_projectGuid, DbType.Guid))
 
         Return searchGrp
@@ -402,7 +402,7 @@ Class ConnectivityMain
         Dim orDaoSettings As New DAOBaseHelper(New Common.Actions.ConnectivityMain(), "Connectivity Main")
         orDaoSettings.SourceSchema = New Schema.CrossConnect
 
-        orDaoSettings.ParentGuidFieldName = Schema.View.ConnectivityImportByPath.Fields.ImportCablePathRecGuid.ToString
+        orDaoSettings.ParentGuidFieldName = Schema.View.ConnectivityImportByPath.Fields.ConnectionPathGUID.ToString
         orDaoSettings.Displays.InsertUpdate = "Connectivity.InsertUpdate"
 
         orDaoSettings.Displays.List = "Connectivity.List.PathsByAssignment.ByImportPath"

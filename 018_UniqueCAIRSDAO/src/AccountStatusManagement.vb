@@ -96,7 +96,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
     Private Sub Is_Change_Applied(p_modelState As Utilities.ModelState)
         Dim changeGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
         Dim schema As New Common.Schema.AccountStatusManagement()
-        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.AccountStatusManagement.Fields.guid), "=", changeGUID)
+        Dim searchItem As New Utilities.Search.SearchItem(schema.Fn(Common.Schema.AccountStatusManagement.Fields.guid), Utilities.Search.Operative.Equal, changeGUID)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem)
         Dim dateApplied As String = schema.Fn(Common.Schema.AccountStatusManagement.Fields.date_applied)
 
@@ -120,7 +120,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
         ' The duplicate pass below compares each entry only with the one just before it in
         ' this order.
         queryArgs.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(schema.FnDateRequested))
-        queryArgs.SearchGroup.Items.Add(Unique.Utilities.Search.Item.NewIsNullSearch(schema.FnDateApplied))
+        queryArgs.SearchGroup.Items.Add(Unique.Utilities.Search.Item.NewIsNullSearch(schema.FnDateApplied, True))
         queryArgs.SearchGroup.Items.Add(New Unique.Utilities.Search.Item(schema.FnDateRequested, "<=", Now, DbType.Date))
         Dim dtoList = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.AccountStatusManagement.DTOBasic).List(queryArgs)
 
@@ -198,7 +198,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
         ' order, backdateStatus ends as the latest status applied before the new date. The
         ' current change is not applied yet, so it is not among them.
         queryArgs.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(schema.FnDateApplied))
-        queryArgs.SearchGroup.Items.Add(New Unique.Utilities.Search.Item(schema.FnBillingAccountGUID, "=", statusDTO.BillingAccountGUID))
+        queryArgs.SearchGroup.Items.Add(New Unique.Utilities.Search.SearchItem(schema.FnBillingAccountGUID, Unique.Utilities.Search.Operative.Equal, statusDTO.BillingAccountGUID))
         queryArgs.SearchGroup.Items.Add(Utilities.Search.Item.NewIsNullSearch(schema.FnDateApplied, False))
 
         Dim existingChangeRecords = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.AccountStatusManagement.DTOBasic).List(queryArgs)
@@ -298,7 +298,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
     ''' </summary>
     Private Function GetLastAccountBillDate(ByVal thisAccountGuid As Guid) As Date?
         Dim schema As New Common.Schema.BilledHistory
-        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID), , thisAccountGuid)
+        Dim searchItem As New Utilities.Search.SearchItem(schema.Fn(Common.Schema.BilledHistory.Fields.BillingAccountGUID), Utilities.Search.Operative.Equal, thisAccountGuid)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem, , "ORDER BY " & schema.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date) & " DESC", 1)
         If dt.Rows.Count > 0 Then
             Return CDate(dt.Rows(0).Item(schema.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date)))
@@ -382,7 +382,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
     Private Sub UpdateAccountStatus__CloseAccount_BilledAssignmentAccounts(ByVal statusDTO As Table.AccountStatusManagement.DTOBasic)
         Dim backDateStartDate As Date = statusDTO.DateRequested.Date
         Dim schema As New Common.Schema.BilledAssignmentAccounts
-        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.billing_account_guid),, statusDTO.BillingAccountGUID)
+        Dim searchItem As New Utilities.Search.SearchItem(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.billing_account_guid), Utilities.Search.Operative.Equal, statusDTO.BillingAccountGUID)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem)
         Dim endOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.end_date)).Ordinal
         Dim startOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.start_date)).Ordinal
@@ -446,7 +446,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
 
         Dim backDateStartDate As Date = statusDTO.DateRequested.Date
         Dim schema As New Common.Schema.EquipmentServiceAssignedItem
-        Dim searchItem As New Utilities.Search.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.GUID),, thisBASGuid.Value)
+        Dim searchItem As New Utilities.Search.SearchItem(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.GUID), Utilities.Search.Operative.Equal, thisBASGuid.Value)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem)
         Dim endOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Delete_Date)).Ordinal
         Dim startOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.Install_Date)).Ordinal
@@ -487,7 +487,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
         Dim schema As New Common.Schema.View.BillingAccountCurrentStatus()
         Dim billingAcctGuid As String = schema.Fn(Common.Schema.View.BillingAccountCurrentStatus.Fields.GUID)
         Dim dateRequested As String = schema.Fn(Common.Schema.View.BillingAccountCurrentStatus.Fields.Effective_Date)
-        Dim acctStatusSI As New Utilities.Search.Item(billingAcctGuid, "=", billingAccountGUID)
+        Dim acctStatusSI As New Utilities.Search.SearchItem(billingAcctGuid, Utilities.Search.Operative.Equal, billingAccountGUID)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.ViewName, acctStatusSI)
 
         ' FromDate takes date_requested from the first row the view returns, or Nothing when

@@ -58,7 +58,7 @@ Partial Class BillExecution
                     Else
                         'Direct Funded
                         .AddRawSQLText("SUM(")
-                        If callTableViewName = CallRecord.ObjectDefinition.TableName Then
+                        If callTableViewName = Schema.CallRecord.TblName Then
                             .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                         Else
                             .AddRawSQLText(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled))
@@ -82,7 +82,7 @@ Partial Class BillExecution
                     If isAccountFunded AndAlso isTypeFunded Then
                         'Mission Funded
                         .AddRawSQLText("SUM(")
-                        If callTableViewName = CallRecord.ObjectDefinition.TableName Then
+                        If callTableViewName = Schema.CallRecord.TblName Then
                             .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                         Else
                             .AddRawSQLText(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled))
@@ -98,7 +98,7 @@ Partial Class BillExecution
                     .AddRawSQLText(tblCallRecordList.ViewName)
 
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.BilledHistoryRecordGUID), "=", histGuid)
+                    .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.BilledHistoryGUID), "=", histGuid)
 
                     .AddRawSQLText(" AND ")
                     ' Only rows that carry a billed charge are counted.
@@ -114,7 +114,7 @@ Partial Class BillExecution
                     ' call type is NULL fails every <> test, so such rows drop out once the list
                     ' has entries.
                     .AddRawSQLText(" AND ")
-                    If callTableViewName = CallRecord.ObjectDefinition.TableName Then
+                    If callTableViewName = Schema.CallRecord.TblName Then
                         .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), " <> ", calltype)
                     Else
                         .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.Call_Type), " <> ", calltype)

@@ -199,7 +199,7 @@ Partial Friend Class BillExecution
         ''' </summary>
         Friend ReadOnly Property Statement_Balance As Decimal
             Get
-                Dim fieldname = m_schBalance.FnAdditional(PortalBalanceCombined.AdditionalFields.Account_Balance)
+                Dim fieldname = m_schBalance.FnAdditional(PortalBalanceCombined.AdditionalFields.Statement_Balance)
                 Return CDec(m_drCurrent(fieldname))
             End Get
         End Property

@@ -150,13 +150,13 @@ Partial Class BillExecution
             Dim sch As New AccountsPendingStatusChange
             ' Rows are ordered by pending change date, so the first row after sorting is the
             ' one shown.
-            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(Schema.BillingAccount.Fields.GUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, " ORDER BY " & sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate), 1, "*", Nothing, False)
+            Dim dt As DataTable = Me.m_daoBaseClass.DoSelectWithoutDisplay(sch.ViewName, New Item(sch.Fn(Schema.BillingAccount.Fields.GUID), "=", Me.m_helpBillRecord.Values.BillingAccountGUID, DbType.Guid, "", Search.SimpleSqlFunctionType.None), True, " ORDER BY " & sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.Pending_Date_Requested), 1, "*", Nothing, False)
 
             If Not ADOMod.IsDataTableWithRows(dt) Then Return
 
             With dt.Rows(0)
-                Dim pendingStatus As Schema.BillingAccount.Status = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.StatusPending))
-                Dim pendingStatusDate As Date = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.PendingStatusChangeDate))
+                Dim pendingStatus As Schema.BillingAccount.Status = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.Pending_Status))
+                Dim pendingStatusDate As Date = .Item(sch.FnAdditional(AccountsPendingStatusChange.AdditionalFields.Pending_Date_Requested))
                 Dim pendingDescription As String
 
                 Select Case pendingStatus
@@ -555,7 +555,7 @@ Partial Class BillExecution
                         Dim sch As New Schema.View.AccountBalanceUnofficialComplete
                         Dim dt As DataTable = GetAccountBalanceCompleteDataTable()
                         If ADOMod.IsDataTableWithRows(dt) Then
-                            m_AccountOverdueStatus = "Account is <b>" & CType(dt.Rows(0)(sch.FnAdditional(Schema.View.AccountBalanceUnofficialComplete.AdditionalFields.AccountStatus)), String) & "</b>"
+                            m_AccountOverdueStatus = "Account is <b>" & CType(dt.Rows(0)(sch.FnAdditional(Schema.View.AccountBalanceUnofficialComplete.AdditionalFields.Current_Status)), String) & "</b>"
                             ' The days past due are appended only when this byte equals 1.
                             ' With a 12-day lag the result reads "Account is <b>...</b> by 12
                             ' day(s)."

@@ -127,7 +127,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		' Both joins are inner joins, so a segment is picked up only when its circuit already
 		' has a billed link. A segment appears once for each billed link its circuit has.
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.Circuit, False), schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), False, Nothing, False))
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), schCircuitAssoc.TableName, schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.RecordGUID, False), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), schCircuitAssoc.TableName, schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.CircuitGUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		cmdBuilder.AddSQLExpression(schAssoc.Fn(Schema.BilledAssignmentSegmentAssoc.Fields.BilledAssignmentGUID, True), " IS ", DBNull.Value, DbType.Guid)
@@ -180,7 +180,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.WorkOrder, True))
+		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.Order_Number, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.ClrGUID, True))
 
@@ -191,7 +191,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		Dim dtMissing As DataTable = helperDAO.FillDataTable(cmdBuilder.BuildDbCommand(True), schAssoc.TableName, False, False)
 		' ClrGUID fills the site column of the new billed record.
-		AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.WorkOrder, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.ClrGUID, False)).Ordinal, -1)
+		AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.Order_Number, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schWorkOrder.Fn(Schema.WorkOrderMain.Fields.ClrGUID, False)).Ordinal, -1)
 	End Sub
 
 	''' <summary>
@@ -356,7 +356,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		' The inner joins limit this to sets that already have a billed record and a row in
 		' PrimaryNumberOnSet. Sets without a billed record are left to the add path.
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schPrimaryView.ViewName, schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.PrimaryKey), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schPrimaryView.ViewName, schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.GUID), False, Nothing, False))
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID, False), schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.GUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")

@@ -371,9 +371,9 @@ Partial Friend Class BillExecution
         Else
             Dim pbcsSchema As New View.PortalBillCombinedSummary
 
-            Dim startDateFieldName As String = pbcsSchema.Fn(pbcsSchema.BillRunDateFrom, False)
-            Dim endDateFieldName As String = pbcsSchema.Fn(pbcsSchema.BillRunDateTo, False)
-            Dim orgGuidFieldName As String = pbcsSchema.Fn(pbcsSchema.BillingAccountType, False)
+            Dim startDateFieldName As String = pbcsSchema.Fn(View.PortalBillCombinedSummary.Fields.Bill_From_Date, False)
+            Dim endDateFieldName As String = pbcsSchema.Fn(View.PortalBillCombinedSummary.Fields.Bill_To_Date, False)
+            Dim orgGuidFieldName As String = pbcsSchema.Fn(View.PortalBillCombinedSummary.Fields.Account_Type, False)
 
             ' Missing keys do not throw here: CDate and CByte of Nothing give the default date
             ' and 0.

@@ -40,7 +40,7 @@ Partial Friend Class BillExecution
         Dim tableConsolidatedBillDate As New Schema.View.PortalConsolidatedBillDate
 
         ' Newest billing period first.
-        Dim orderBy As String = " ORDER BY " & tableConsolidatedBillDate.Fn(Schema.View.PortalConsolidatedBillDate.Fields.BillingPeriodTo, False) & " DESC"
+        Dim orderBy As String = " ORDER BY " & tableConsolidatedBillDate.Fn(Schema.View.PortalConsolidatedBillDate.Fields.Bill_To_Date, False) & " DESC"
 
         Dim AccountGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable.Item("AccountGUID"))
         ' Guid.Empty means no account was given. All bill date ranges are then listed without
@@ -81,7 +81,7 @@ Partial Friend Class BillExecution
         builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.Certified_Date))
 
         builder.AddCommaToSQLText()
-        builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.CertifiedComments))
+        builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.Certified_Note))
 
         builder.AddCommaToSQLText()
         builder.AddRawSQLText(view.Fn(Schema.View.BillingCertifiedBillsList.Fields.BillerOrG2G))

@@ -72,8 +72,8 @@ Partial Class BillExecution
 
             Dim schemaSummary = helpReport.GetSummarySchema
             ' A summary section is added only when the report data contains the summary table.
-            If ds_detail.Tables.Contains(schemaSummary.TableName) Then
-                Dim schemaSource As DataTable = ds_detail.Tables(schemaSummary.TableName)
+            If ds_detail.Tables.Contains(schemaSummary.TableOrViewName) Then
+                Dim schemaSource As DataTable = ds_detail.Tables(schemaSummary.TableOrViewName)
                 Dim objDatasetExport As New Common.Helpers.Billing.ReportSummaryDatasetExport(New Common.Helpers.Billing.BaseReportSummary(helpReport, schemaSource, schemaSummary), _
                                                                                               GetLocalCurrencySymbol())
                 ' Smart reports show the summary ahead of the detail; other reports put it after.

@@ -289,7 +289,7 @@ Partial Friend Class BillExecution
             cmd.AddRawSQLText("SELECT * FROM ")
             cmd.AddRawSQLText(schView.ViewName)
             cmd.AddRawSQLText(" WHERE ")
-            cmd.AddSQLExpression(schView.Fn(AccountTCOResolved.Fields.BILLING_ACCOUNT_GUID, False), "=", accountGuid, DbType.Guid)
+            cmd.AddSQLExpression(schView.Fn(AccountTCOResolved.Fields.GUID, False), "=", accountGuid, DbType.Guid)
             Dim dtAccounts As DataTable = myAccountDAO.FillDataTable(cmd.BuildDbCommand(True), schView.ViewName, False, False)
             If dtAccounts Is Nothing OrElse dtAccounts.Rows.Count = 0 Then Return String.Empty
 
@@ -308,8 +308,8 @@ Partial Friend Class BillExecution
                 returnAccountNumber = CStr(acctRow(schView.Fn(AccountTCOResolved.Fields.ACCOUNT_NUMBER, False)))
                 ' An empty guid here, or a DBNull value if ObjectToGuid maps it to empty,
                 ' skips the subscriber lookup for this row.
-                accountGuidFinal = GuidHelper.ObjectToGuid(acctRow(schView.Fn(AccountTCOResolved.Fields.SUBSCRIBER_BILLING_ACCOUNT_GUID, False)))
-                tcoGuidFinal = GuidHelper.ObjectToGuid(acctRow(schView.Fn(AccountTCOResolved.Fields.TCO_MAIN_GUID, False)))
+                accountGuidFinal = GuidHelper.ObjectToGuid(acctRow(schView.Fn(AccountTCOResolved.Fields.GUID, False)))
+                tcoGuidFinal = GuidHelper.ObjectToGuid(acctRow(schView.Fn(AccountTCOResolved.Fields.TCOGuid, False)))
 
                 'if we have someone
                 If accountGuidFinal <> Guid.Empty Then

@@ -172,7 +172,7 @@ Partial Friend Class BillExecution
       Dim cll As New Common.Schema.CallRecord
       Dim sortList As New List(Of CoreBase.Root.DAOCore.DAODataCommand.SortItem)
       sortList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(cll.Fn(cll.Fields.CallBilledDate, False)))
-      sortList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(cll.Fn(cll.Fields.CallDateTime, False)))
+      sortList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(cll.Fn(cll.Fields.Call_Date, False)))
       Return sortList
     End Function
 
@@ -251,7 +251,7 @@ Partial Friend Class BillExecution
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentRate), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.Amount_Due), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.Net_Payment), Utilities.SQLAggregateFunction.None))
-      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentDate), Utilities.SQLAggregateFunction.None))
+      lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.Received_Date), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.PaymentText), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.IsTotalPayment), Utilities.SQLAggregateFunction.None))
       lstSelect.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(fnd.Fn(fnd.Fields.FundingAccount), Utilities.SQLAggregateFunction.None))
@@ -272,7 +272,7 @@ Partial Friend Class BillExecution
       cb.AddRawSQLText(fnd.ViewName)
       cb.AddWhereClause()
       ' Funding rows are matched on AccountGUID against the bill's billed history GUID.
-      cb.AddSQLExpression(fnd.Fn(fnd.Fields.AccountGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
+      cb.AddSQLExpression(fnd.Fn(fnd.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
       Return cb.BuildDbCommand(True)
     End Function
     ''' <summary>

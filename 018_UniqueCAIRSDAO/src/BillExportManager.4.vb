@@ -266,7 +266,7 @@ Friend Partial Class BillExecution
 
                 ' Reads the address GUID from the billing account's AddressIDFK column.
                 Dim myaddressGuid As Guid = ObjectToGuid(Me.m_daoBaseClass.ExecuteScalarByRecord(myDAO, Schema.BillingAccount.TblName,
-                                                       Schema.BillingAccount.Fields.AddressIDFK.ToString, m_helpBillRecord.Values.BillingAccountGUID, "GUID", False))
+                                                       Schema.BillingAccount.Fields.BillingAddressGUID.ToString, m_helpBillRecord.Values.BillingAccountGUID, "GUID", False))
 
                 ' An empty GUID, which equals Nothing, means no address is linked to the
                 ' account.

@@ -221,7 +221,7 @@ Partial Class BillExecution
             myTemplate.BilledHistoryGUID = m_helpBillRecord.Values.BilledHistoryGUID
             myTemplate.BillingAccountGUID = m_helpBillRecord.Values.BillingAccountGUID
             ' Only the summary level is requested, so no per-call detail rows come back.
-            myTemplate.ReportDetail = CairsBaseReportTemplate.ReportDetail.SummaryOnly
+            myTemplate.ReportDetail = Unique.DTO.Table.BaseReportTemplate.ReportDetail.Total_Only
             myTemplate.ReportSelection = reportSelection
             myTemplate.ShowSeparateCallTypes = showSeparateCallTypes
             ' Vendor charges stay combined, and neither official nor unofficial calls are
@@ -260,7 +260,7 @@ Partial Class BillExecution
         ''' field.
         ''' </summary>
         Friend Sub ExportBillSummaryToXLSX(xlsxWorkbook As Workbook, accountType As Schema.BillingAccount.Account_Type)
-            Dim managerCore As Root.DAOCore.IDAOManager
+            Dim managerCore As CoreBase.Root.DAOCore.IDAOManager
             Dim myListFieldSelect As List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
             Dim ordinals As Dictionary(Of String, Integer)
             Dim mySheet As Workbook.Worksheet

@@ -70,7 +70,7 @@ Public Class Building
         sortFields.Append(" ORDER BY ")
         sortFields.Append(Schema.View.BuildingCableService.Fields.SiteName.ToString)
         sortFields.Append(",")
-        sortFields.Append(Schema.View.BuildingCableService.Fields.Name.ToString)
+        sortFields.Append(Schema.View.BuildingCableService.Fields.Building_Name.ToString)
 
         ' Distinct on the building GUID, so a building matched by several rows of the cable
         ' service view is listed once.
@@ -89,7 +89,7 @@ Public Class Building
         sortFields.Append(" ORDER BY ")
         sortFields.Append(Schema.View.BuildingCableService.Fields.SiteName.ToString)
         sortFields.Append(",")
-        sortFields.Append(Schema.View.BuildingCableService.Fields.Name.ToString)
+        sortFields.Append(Schema.View.BuildingCableService.Fields.Building_Name.ToString)
 
         ' Same display and sort as Do_ListByCableService, but no distinct field is passed.
         MyBase.DoList(p_modelState _
@@ -171,7 +171,7 @@ Public Class Building
         MyBase.DoList(p_modelState, Display.Keys.Building.ListByTerminalAndFrame, _
                                                      Nothing, _
                                                       " ORDER BY " & _
-                                                      Schema.View.BuildingTerminalFrameList.AdditionalFields.BuildingAddr.ToString & "," & _
+                                                      Schema.Building.Fields.Address_Line_1.ToString & "," & _
                                                       Schema.Building.Fields.Building_Name.ToString)
     End Sub
 

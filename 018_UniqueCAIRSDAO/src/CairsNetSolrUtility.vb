@@ -83,7 +83,7 @@ Public Class ProducerConsumerChangeLog
   Private Sub UpdateGlobalSearchDeltaImportLog(lstChange As List(Of ChangeEntry), ByRef hshAffectedCategories As HashSet(Of Utilities.Solr.SolrConstants.Entity), ByRef isPerformDelete As Boolean)
     'bulk insert to temp table (bulk insert is usually fast (< 10 seconds for a million records)
 
-    Dim tbl As DataTable = New Common.Schema.Utility.TableBuilder(Of Common.Schema.GlobalSearchDeltaImportLog).CreateDataTable
+    Dim tbl As DataTable = (New Common.Schema.Utility.TableBuilder(Of Common.Schema.GlobalSearchDeltaImportLog)).CreateDataTable
     Dim tmpSample As New Common.Schema.GlobalSearchDeltaImportLog
     ' A single deleted record in the batch is enough to make the import run DeleteByGuid.
     isPerformDelete = False
@@ -116,7 +116,7 @@ Public Class ProducerConsumerChangeLog
     CairsNetSolrUtility.PerformIncrementalFullImport(throwErrors, hshAffectedEntities, isPerformDelete)
 
     'this will wait until search index finish since we need timestamp of index finish
-    While CoreBase.GlobalSearch.SolrUtility.ImportStatus = CoreBase.GlobalSearch.SolrUtility.SolrImportStatus.InProcess
+    While CoreBase.GlobalSearch.SolrUtility.ImportStatus = CoreBase.GlobalSearch.SolrUtility.SolrImportStatus.Busy
       System.Threading.Thread.Sleep(THREAD_SLEEP_MS)
     End While
   End Sub
@@ -197,7 +197,7 @@ Public Class CairsNetSolrUtility
       GetEncodedString(query),
       GetEncodedString(resultFormat),
       resultStartIndex,
-      Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.category),
+      Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.SolrCategory),
       GetFilterQueries(categoryKey),
       "|~S~|",
       "|~E~|",
@@ -227,12 +227,12 @@ Public Class CairsNetSolrUtility
       ' This part matches documents with no site field, so those documents stay visible to
       ' site-limited users. Example with two sites: (*:* -site:[* TO *]) OR site:(guid1 OR
       ' guid2).
-      Dim strBase As String = "(*:* -" & Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.site) & ":[* TO *])"
+      Dim strBase As String = "(*:* -" & Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.SiteGUID) & ":[* TO *])"
       ' Aggregate throws on an empty sequence, so the site list is added only when the user has
       ' at least one site.
       If m_UserPrivs.CoreUser.SiteAssoc IsNot Nothing AndAlso m_UserPrivs.CoreUser.SiteAssoc.Count > 0 Then
         strBase &= " OR " &
-                   Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.site) &
+                   Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.SiteGUID) &
                    ":(" &
                    m_UserPrivs.CoreUser.SiteAssoc.Select(Function(x As Guid) x.ToString()).Aggregate(Function(x, y) x & " OR " & y) &
                    ")"
@@ -258,7 +258,7 @@ Public Class CairsNetSolrUtility
            "{!tag=ctgry}" &
            GetEncodedString(
              String.Concat(
-               Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.category),
+               Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.SolrCategory),
                ":(""",
                Utilities.GlobalSearch.SearchCategoryDefinition.FnCategoryKey(categoryKey),
                """)"
@@ -290,7 +290,7 @@ Public Class CairsNetSolrUtility
     Return "fq=" &
            GetEncodedString(
          String.Concat(
-            Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.category),
+            Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.SolrCategory),
             ":(",
             allowedCategories,
             ")"))
@@ -463,7 +463,7 @@ Public Class CairsNetSolrUtility
 
   Private Shared Sub DeleteByGuid(throwErrors As Boolean, commit As Boolean, optimize As Boolean)
     Dim solrQuery As New CoreBase.GlobalSearch.SolrImportQuery
-    Dim strQuery As String = GetQuery(solrQuery.DictEntity(Utilities.Solr.SolrConstants.Entity.DeleteByGuid), False, LastIndexTime, Nothing)
+    Dim strQuery As String = GetQuery(solrQuery.DictEntity(Utilities.Solr.SolrConstants.Entity.DeleteEntity), False, LastIndexTime, Nothing)
 
     Using daoCmd As CoreBase.Root.DAOCore.DAODataCommand.SimpleCommand = New CoreBase.Root.DAOCore.DAODataCommand.SimpleCommand(strQuery)
       Using myReader As Data.Common.DbDataReader = daoCmd.ExecuteReader

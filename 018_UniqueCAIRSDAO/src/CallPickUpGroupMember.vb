@@ -145,7 +145,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 		' instance after the list returns.
 		Me.m_settings.ParentGuidFieldName = Schema.View.CallPickUpGroupMemberView.Fields.CallPickUpGroupGUID.ToString
 		Me.m_settings.SourceSchema = New Schema.View.CallPickUpGroupMemberView
-		Me.m_settings.PrimarySortField = Schema.View.CallPickUpGroupMemberView.Fields.Pattern.ToString
+		Me.m_settings.PrimarySortField = Schema.View.CallPickUpGroupMemberView.Fields.Directory_Number.ToString
 		MyBase.DoList(p_modelState)
 	End Sub
 
@@ -185,7 +185,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 		Me.m_UserPrivs = p_userPrivs
 
 		' Get all the data table of all records in CAIRS, and in Switch
-		Dim syncTable As DataTable = Me.SwitchSync.GetRecordsToSync(recordguid, "CallPickUpGroupDataSync", "GUID", DTO.Table.SwitchSyncProject.RecordsToSync.UnSynced)
+		Dim syncTable As DataTable = SwitchSync.GetRecordsToSync(recordguid, "CallPickUpGroupDataSync", "GUID", DTO.Table.SwitchSyncProject.RecordsToSync.UnSynced)
 		Dim switchGuid As Guid = CType(p_modelState.HashTable("SwitchGUID"), Guid)
 
 		Dim doAutoUpdate As Boolean
@@ -205,7 +205,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 				ElseIf CType(syncTable.Rows(i).Item("Record_State"), Integer) = 1 Then
 					Me.DoOutOfSync(syncTable.Rows(i))
 				End If
-				Me.SwitchSync.SetRecordToInSync(CType(syncTable.Rows(i).Item("GUID"), Guid),
+				SwitchSync.SetRecordToInSync(CType(syncTable.Rows(i).Item("GUID"), Guid),
 											 "CallPickUpGroupDataSync")
 			Catch ex As Exception
 				Dim errorMesages As String
@@ -216,7 +216,7 @@ Public Class CallPickUpGroupMember : Inherits DAOBase
 				Else
 					errorMesages = syncTable.Rows(i).Item("Status").ToString & ";EXCEPTION: " & ex.Message
 				End If
-				Me.SwitchSync.SetRecordToError(CType(syncTable.Rows(i).Item("GUID"), Guid), "CallPickUpGroupDataSync", errorMesages)
+				SwitchSync.SetRecordToError(CType(syncTable.Rows(i).Item("GUID"), Guid), "CallPickUpGroupDataSync", errorMesages)
 			End Try
 		Next
 

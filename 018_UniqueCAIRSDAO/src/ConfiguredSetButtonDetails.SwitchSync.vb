@@ -1010,9 +1010,9 @@ Public Class ConfiguredSetButtonDetails
                     ' MIN and MAX over no matching rows still return one row holding NULL, and
                     ' ExecuteScalar below turns that into an exception. For example, keys 4, 9
                     ' and 15 give 4 with maxKEY False and 15 with maxKEY True.
-                    cmdBuilderSelect.AddRawSQLText($"SELECT MAX({ schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.MatrixKey, False)}) FROM {schTempBtn.TableName} WHERE ")
+                    cmdBuilderSelect.AddRawSQLText($"SELECT MAX({ schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False)}) FROM {schTempBtn.TableName} WHERE ")
                 Else
-                    cmdBuilderSelect.AddRawSQLText($"SELECT MIN({ schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.MatrixKey, False)}) FROM {schTempBtn.TableName} WHERE ")
+                    cmdBuilderSelect.AddRawSQLText($"SELECT MIN({ schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False)}) FROM {schTempBtn.TableName} WHERE ")
                 End If
                 cmdBuilderSelect.AddSQLExpression(schTempBtn.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID, False), "=", Guid.Empty, DbType.Guid)
 

@@ -262,9 +262,9 @@ Public Class ConnectionPath
 	''' <returns></returns>
 	''' <remarks></remarks>
 	Private Function DoSelect_GetConnectionPathWithAssignment(ByVal schPath As View.ConnectionPathWithAssignment, ByVal pathGuid As Guid) As DataTable
-		Dim itemGroup As New Search.Item(schPath.Fn(View.ConnectionPathWithAssignment.Fields.Guid_ConnectionGroup, False), "=", pathGuid, DbType.Guid)
+		Dim itemGroup As New Search.Item(schPath.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionGroupGUID, False), "=", pathGuid, DbType.Guid)
 		' Rows come back sorted by SeqNo.
-		Dim tblPath As DataTable = DoSelectWithoutDisplay(schPath.ViewName, itemGroup, False, " ORDER BY " & schPath.Fn(View.ConnectionPathWithAssignment.Fields.SeqNo, False), 0, "*", Nothing, False)
+		Dim tblPath As DataTable = DoSelectWithoutDisplay(schPath.ViewName, itemGroup, False, " ORDER BY " & schPath.Fn(View.ConnectionPathWithAssignment.Fields.Path_Number, False), 0, "*", Nothing, False)
 		Return tblPath
 	End Function
 
@@ -278,7 +278,7 @@ Public Class ConnectionPath
 		Dim schViewPathRange As Schema.View.ConnectionGroupPathRange = New Schema.View.ConnectionGroupPathRange()
 		MyBase.DoSelectWithoutDisplay(p_ModelState, _
 		    schViewPathRange.ViewName, _
-		    schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GroupGuid), _
+		    schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GUID), _
 		    False, Nothing, 0, "*", Nothing, False)
 
 	End Sub
@@ -409,7 +409,7 @@ Public Class ConnectionPath
 
 		Dim pathRangeRow As DataRow = dsMain.Tables(schViewPathRange.ViewName).Rows(0)
 		' Group and bounds come from the first row of the range view table.
-		Dim connectionGroupGuid As Guid = CType(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GroupGuid)), Guid)
+		Dim connectionGroupGuid As Guid = CType(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GUID)), Guid)
 		Dim lowerBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.Start_Path)))
 		Dim upperBound As Integer = CInt(pathRangeRow.Item(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.End_Path)))
 
@@ -456,7 +456,7 @@ Public Class ConnectionPath
 		Dim pathRangeRow As DataRow = masterDataSet.Tables(schViewPathRange.ViewName).Rows(0)
 
 		Dim listModelState As New ModelState("ConnectionPath.LIST")
-		listModelState.HashTable.Item("GUID") = pathRangeRow(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GroupGuid))
+		listModelState.HashTable.Item("GUID") = pathRangeRow(schViewPathRange.Fn(Schema.View.ConnectionGroupPathRange.Fields.GUID))
 		listModelState.HashTable.Item("DataSet") = masterDataSet
 		' Passing the master dataset on is what limits this list to the range.
 		' DoList_WithSearch sees the range view table in it and adds the SeqNo bounds; without

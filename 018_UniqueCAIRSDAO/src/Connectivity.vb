@@ -254,7 +254,7 @@ Friend Class Connectivity
         Dim schAssignmentList As New View.AssignmentList
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(dao)
-        sqlBuilder.AddRawSQLText(String.Concat("SELECT ", schAssignmentList.Fn(View.AssignmentList.Fields.DeviceName_PortName), " FROM AssignmentList WHERE "))
+        sqlBuilder.AddRawSQLText(String.Concat("SELECT ", schAssignmentList.Fn(View.AssignmentList.Fields.Port), " FROM AssignmentList WHERE "))
         sqlBuilder.AddSQLExpression("GUID", "=", assignmentGUID, DbType.Guid)
 
         Dim result As Object = dao.DB.ExecuteScalar(sqlBuilder.BuildDbCommand(True))
@@ -269,7 +269,7 @@ Friend Class Connectivity
         Dim schAssignmentList As New View.AssignmentList
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(dao)
-        sqlBuilder.AddRawSQLText(String.Concat("SELECT ", schAssignmentList.Fn(View.AssignmentList.Fields.DeviceName_CName), " FROM AssignmentList WHERE "))
+        sqlBuilder.AddRawSQLText(String.Concat("SELECT ", schAssignmentList.Fn(View.AssignmentList.Fields.Item_Number_or_Name), " FROM AssignmentList WHERE "))
         sqlBuilder.AddSQLExpression("GUID", "=", assignmentGUID, DbType.Guid)
 
         Dim result As Object = dao.DB.ExecuteScalar(sqlBuilder.BuildDbCommand(True))
@@ -657,17 +657,17 @@ Friend Class Connectivity
 
     Private Sub DoListByBuilding(ByVal p_modelState As Utilities.ModelState)
         m_settings.ParentGuidFieldName = View.BuildingAssignmentList.Fields.BuildingGUID.ToString
-        m_settings.PrimarySortField = View.BuildingAssignmentList.Fields.Device.ToString
-        m_settings.SecondarySortField = View.BuildingAssignmentList.Fields.PortOrLineNumber.ToString
+        m_settings.PrimarySortField = View.BuildingAssignmentList.Fields.Item_Number_or_Name.ToString
+        m_settings.SecondarySortField = View.BuildingAssignmentList.Fields.Port.ToString
         m_settings.Displays.List = "Connectivity.List.ByBuilding"
 
         MyBase.DoList(p_modelState, "Connectivity.List.ByBuilding", m_settings.ParentGuidFieldName, DoList_OrderByClause())
     End Sub
 
     Private Sub DoListByConnectionWithBP(ByVal p_modelState As Utilities.ModelState)
-        m_settings.ParentGuidFieldName = View.BuildingAssignmentList.Fields.ConnectionPath.ToString
-        m_settings.PrimarySortField = View.BuildingAssignmentList.Fields.Device.ToString
-        m_settings.SecondarySortField = View.BuildingAssignmentList.Fields.PortOrLineNumber.ToString
+        m_settings.ParentGuidFieldName = View.BuildingAssignmentList.Fields.ConnectionGUID.ToString
+        m_settings.PrimarySortField = View.BuildingAssignmentList.Fields.Item_Number_or_Name.ToString
+        m_settings.SecondarySortField = View.BuildingAssignmentList.Fields.Port.ToString
         m_settings.Displays.List = "Connectivity.List.ByBuilding"
 
         MyBase.DoList(p_modelState, "Connectivity.List.ByBuilding", m_settings.ParentGuidFieldName, DoList_OrderByClause())
@@ -688,7 +688,7 @@ Friend Class Connectivity
         If RecordInUse(dao, keyGuid, "Building", "GUID") = True Then
             fieldName = View.BuildingFillPercentage.AdditionalFields.BuildingGUID.ToString
         ElseIf Me.RecordInUse(dao, keyGuid, "ConnectionGroup", "GUID") = True Then
-            fieldName = View.BaseFillPercentage.Fields.ConnectionGroupGUID.ToString
+            fieldName = View.BaseFillPercentage.Fields.ConnectionGUID.ToString
             m_settings.Displays.List = "Connectivity.List.ByConnectionFillPercentage"
         ElseIf Me.RecordInUse(dao, keyGuid, "Terminal", "GUID") = True Then
             fieldName = View.BuildingFillPercentage.AdditionalFields.TerminalGUID.ToString
@@ -753,7 +753,7 @@ Friend Class Connectivity
 
         'Since the page is expecting DBNULL in a GroupID field, remove the DefaultValue property
         'If the user does not leave the no-group insert field at False (the default value) - this error will be thrown anyway
-        CType(p_modelState.HashTable("DataSet"), DataSet).Tables("Connectivity").Columns(View.Connectivity.Fields.ConnectionGroupSeq.ToString).AllowDBNull = True
+        CType(p_modelState.HashTable("DataSet"), DataSet).Tables("Connectivity").Columns(View.Connectivity.Fields.Connection_Sequence.ToString).AllowDBNull = True
         CType(p_modelState.HashTable("DataSet"), DataSet).Tables("ConnectivityTerminalList").Columns(View.ConnectivityTerminalList.Fields.Terminal.ToString).AllowDBNull = True
 
 
@@ -825,11 +825,11 @@ Friend Class Connectivity
         Dim conTrmSearchGroup As Utilities.Search.Group = Nothing
         If crossGuid <> Guid.Empty Then
             conTrmSearchGroup = New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-            conTrmSearchGroup.AddItemToSearch(New Utilities.Search.Item(schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.ConnectionGUID), "=", crossGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+            conTrmSearchGroup.AddItemToSearch(New Utilities.Search.Item(schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.CrossConnectGUID), "=", crossGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             dao.AddWhereClauseFromSearchGroup(conTrmSearchGroup, True)
 
             dao.AddRawSQLText(" ORDER BY ")
-            dao.AddRawSQLText(schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.Sequence))
+            dao.AddRawSQLText(schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.Position))
         End If
 
         Dim dbCmdCross As DbCommand = dao.BuildDbCommand(True)
@@ -851,7 +851,7 @@ Friend Class Connectivity
         Display.Properties.ColumnIsDropdown(dcTerminal) = True
 
         'fill terminal dropdown
-        Dim searchItem As New Utilities.Search.Item(schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.ConnectionGUID), "=", crossGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim searchItem As New Utilities.Search.Item(schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.CrossConnectGUID), "=", crossGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
         DoSelect_FillCrossTerminal_FillTerminalDropdown(dsCross, daoHelper, dbConnection, schCrossTrnl, searchItem)
 
         'Add buildings to dropdown for terminals deleted from those buildings
@@ -917,7 +917,7 @@ Friend Class Connectivity
         dbCmdBuild.Connection = dbConnection
 
         Dim schDrop As New DropdownTableStandard(Display.Properties.DropDownTableName(View.Connectivity.Fields.BuildingGUID.ToString))
-        Dim dtBldgDrop As DataTable = ds.Tables(schDrop.TableName)
+        Dim dtBldgDrop As DataTable = ds.Tables(schDrop.TableOrViewName)
         Dim dictBuilding As New Dictionary(Of Guid, String)
         For Each drBuilding As DataRow In dtBldgDrop.Rows
             Dim thisBuildingGuid As Guid = Utilities.GuidHelper.ObjectToGuid(drBuilding(schDrop.FnValueKey))
@@ -1090,7 +1090,7 @@ Friend Class Connectivity
         Dim results As Utilities.Search.Group = Nothing
         If crossGuid <> Guid.Empty Then
             results = New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
-            Dim fn As String = schConnectivityImportDetail.Fn(View.ConnectivityImportDetail.Fields.ConnectionGUID)
+            Dim fn As String = schConnectivityImportDetail.Fn(View.ConnectivityImportDetail.Fields.CrossConnectGUID)
             results.AddItemToSearch(New Utilities.Search.Item(fn, "=", crossGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         End If
         Return results
@@ -1104,7 +1104,7 @@ Friend Class Connectivity
         If crossGuid <> Guid.Empty Then
             daoCross.AddWhereClauseFromSearchGroup(searchCross, True)
             daoCross.AddRawSQLText(" ORDER BY ")
-            daoCross.AddRawSQLText(schConnectivityImportDetail.Fn(View.ConnectivityImportDetail.Fields.CableNumberOrder))
+            daoCross.AddRawSQLText(schConnectivityImportDetail.Fn(View.ConnectivityImportDetail.Fields.Path_Position))
         End If
         Dim dbCmdCross As DbCommand = daoCross.BuildDbCommand(True)
         Dim dbAdapterCross As DbDataAdapter = daoHelper.GetAdapterWithCommandBuilder()
@@ -1273,7 +1273,7 @@ Friend Class Connectivity
 
         'Since the page is expecting DBNULL in a GroupID field, remove the DefaultValue property
         'If the user does not leave the no-group insert field at False (the default value) - this error will be thrown anyway
-        CType(p_modelState.HashTable("DataSet"), DataSet).Tables("Connectivity").Columns(View.Connectivity.Fields.ConnectionGroupSeq.ToString).AllowDBNull = True
+        CType(p_modelState.HashTable("DataSet"), DataSet).Tables("Connectivity").Columns(View.Connectivity.Fields.Connection_Sequence.ToString).AllowDBNull = True
         CType(p_modelState.HashTable("DataSet"), DataSet).Tables("ConnectivityTerminalList").Columns(View.ConnectivityTerminalList.Fields.Terminal.ToString).AllowDBNull = True
 
     End Sub
@@ -1460,10 +1460,10 @@ Friend Class Connectivity
         End With
 
         'Build List using Row Constructors
-        Dim terminalGroupField As String = schConnectionPickList.Fn(View.ConnectivityConnectionPickList.Fields.ConnectionGroupGUID)
+        Dim terminalGroupField As String = schConnectionPickList.Fn(View.ConnectivityConnectionPickList.Fields.GUID)
         ' The Table1 prefix makes this alias differ from the column of the same name that Table2
         ' selects.
-        Dim terminalGroupAlias As String = "Table1" & schConnectionPickList.Fn(View.ConnectivityConnectionPickList.Fields.ConnectionGroupGUID)
+        Dim terminalGroupAlias As String = "Table1" & schConnectionPickList.Fn(View.ConnectivityConnectionPickList.Fields.GUID)
 
         dbCmd.AddRawSQLText(" FROM ")
         'Build Table 1
@@ -1828,7 +1828,7 @@ Friend Class Connectivity
                 Dim buildingGUID As Guid = Me.TryGetBuildingGuidFromDTO(buildingDTO)
 
                 'Get the building GUID from the terminal GUID
-                objDropSettings.SearchGroup.AddItemToSearch(New Utilities.Search.Item(schConnectionBuildingPickList.Fn(View.ConnectivityBuildingPickList.Fields.BuildingGUID), "=", buildingGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                objDropSettings.SearchGroup.AddItemToSearch(New Utilities.Search.Item(schConnectionBuildingPickList.Fn(View.ConnectivityBuildingPickList.Fields.GUID), "=", buildingGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
                 'Filter the allowed list of buildings here by the any other restraining fields (floor, room)
                 If terminalDTO Is Nothing OrElse String.IsNullOrEmpty(terminalDTO.Room) Then
@@ -1848,7 +1848,7 @@ Friend Class Connectivity
         'Filter the allowed list of buildings here by the site
         Dim connectionSiteGuid As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable("Site_GUID"))
         If connectionSiteGuid <> Guid.Empty Then
-            tempItem = New Utilities.Search.Item(schConnectionBuildingPickList.Fn(View.ConnectivityBuildingPickList.Fields.BuildingSite), "=", connectionSiteGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+            tempItem = New Utilities.Search.Item(schConnectionBuildingPickList.Fn(View.ConnectivityBuildingPickList.Fields.SiteGUID), "=", connectionSiteGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
             objDropSettings.SearchGroup.AddItemToSearch(tempItem)
         End If
 
@@ -1945,7 +1945,7 @@ Friend Class Connectivity
             'Add aliases as necessary for a select
             If ForSelect = True Then
                 Select Case dbField.NameInView
-                    Case View.ConnectivityBuildingPickList.Fields.BuildingGUID.ToString
+                    Case View.ConnectivityBuildingPickList.Fields.GUID.ToString
                         sqlSelect.Append(" AS ")
                         sqlSelect.Append("ValueKEY")
 
@@ -3145,8 +3145,8 @@ Friend Class Connectivity
                             drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.GUID)) = Guid.NewGuid
                             ' Every terminal and path row takes its cross connect GUID from row 0
                             ' of the imported table.
-                            drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.ConnectionGUID)) = dtSource.Rows(0)(schCrossConnect.Fn(Schema.CrossConnect.Fields.GUID, False))
-                            drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.Sequence)) = terminalPosition
+                            drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.CrossConnectGUID)) = dtSource.Rows(0)(schCrossConnect.Fn(Schema.CrossConnect.Fields.GUID, False))
+                            drTerminal(schTerminalList.Fn(View.ConnectivityTerminalList.Fields.Position)) = terminalPosition
                             terminalGuid = terminalLookup.GetTerminalGuid(importHelper(i), importHelper.Building(i), importHelper.BuildingSite(i))
                             ' The names are kept for the error text of the multiple lookup. A
                             ' later leg with the same terminal overwrites the entry.

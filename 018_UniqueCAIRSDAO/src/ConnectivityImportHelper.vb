@@ -21,9 +21,9 @@ Friend Class ConnectivityImportHelper
     Private ModelImport As ModelState
 
     Private Cnx As IConnectionManager
-    Private CmdTerminalLookup As DAODataCommand.StandardLoadSingle(Of Terminal.DTOBasic)
+    Private CmdTerminalLookup As DAODataCommand.StandardLoadSingle(Of DTO.Table.Terminal.DTOBasic)
     Friend CmdMultipleLookup As ConnectionMultipleLookupCommand
-    Friend CmdPathLookup As DAODataCommand.StandardLoadSingle(Of ConnectionPath.DTOBasic)
+    Friend CmdPathLookup As DAODataCommand.StandardLoadSingle(Of DTO.Table.ConnectionPath.DTOBasic)
 
 #End Region
 
@@ -49,9 +49,9 @@ Friend Class ConnectivityImportHelper
         ' rethrowing. The constructor fails, so Dispose is never reached for them.
         Try
             Cnx = DAOFactory.CreateGeneralConnectionManager(ConnectionInitializationBehavior.OpenOnCreate, Nothing)
-            CmdTerminalLookup = New DAODataCommand.StandardLoadSingle(Of Terminal.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
+            CmdTerminalLookup = New DAODataCommand.StandardLoadSingle(Of DTO.Table.Terminal.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
             CmdMultipleLookup = New ConnectionMultipleLookupCommand(Cnx)
-            CmdPathLookup = New DAODataCommand.StandardLoadSingle(Of ConnectionPath.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
+            CmdPathLookup = New DAODataCommand.StandardLoadSingle(Of DTO.Table.ConnectionPath.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
         Catch
             DisposeCommands()
             Throw
@@ -100,7 +100,7 @@ Friend Class ConnectivityImportHelper
     End Sub
 
     Private Sub ProcessCrossConnect(recordGuid As Guid)
-        Dim lstXImport As List(Of CrossImportDetail.DTOBasic) = LoadSingleCrossImportList(recordGuid)
+        Dim lstXImport As List(Of DTO.Table.CrossImportDetail.DTOBasic) = LoadSingleCrossImportList(recordGuid)
         ' With no detail rows there is nothing to mark, so the cross connect is left as it is.
         If lstXImport.Any = False Then
             Exit Sub
@@ -117,7 +117,7 @@ Friend Class ConnectivityImportHelper
             If alreadyConverted Then
                 ' Nothing is turned into an empty string by ChangeImportStatus when changeNotes is
                 ' True, so notes are cleared here too.
-                ChangeImportStatus(lstXImport, CrossImportRawDetail.ImportStatus.Logged, True, Nothing)
+                ChangeImportStatus(lstXImport, DTO.Table.CrossImportRawDetail.ImportStatus.Successful, True, Nothing)
             Else
                 'Group like connectivity
                 Dim lstSorted As New List(Of ImportGroupHelper)
@@ -125,18 +125,18 @@ Friend Class ConnectivityImportHelper
 
                 'when sorted, assign first mutiple guid and related multiple guids
 
-                Dim lstXTerm As New List(Of CrossTerminal.DTOBasic)
-                Dim lstXPath As New List(Of CrossPath.DTOBasic)
+                Dim lstXTerm As New List(Of DTO.Table.CrossTerminal.DTOBasic)
+                Dim lstXPath As New List(Of DTO.Table.CrossPath.DTOBasic)
                 Dim lstSorted2 = SortAndRelateImportGroupList(lstSorted)
                 CreateXTermAndXPathRecords(lstSorted2, lstXTerm, lstXPath)
                 UpdateXTermAndXPathInDatabase(lstXTerm, lstXPath)
 
                 'done with import so clear the notes
-                ChangeImportStatus(lstXImport, CrossImportRawDetail.ImportStatus.Logged, True, String.Empty)
+                ChangeImportStatus(lstXImport, DTO.Table.CrossImportRawDetail.ImportStatus.Successful, True, String.Empty)
             End If
         Catch ex As Exception
-            StandardActions.LogServiceException(ex, "Importing Processed Connectivity", Diagnostics.EventLogEntryType.Error, "cairs.net", 0, Nothing)
-            ChangeImportStatus(lstXImport, CrossImportRawDetail.ImportStatus.Failed, True, ex.Message)
+            Logging.StandardActions.LogServiceException(ex, "Importing Processed Connectivity", Diagnostics.EventLogEntryType.Error, "cairs.net", 0, Nothing)
+            ChangeImportStatus(lstXImport, DTO.Table.CrossImportRawDetail.ImportStatus.Failed, True, ex.Message)
         Finally
             ' Statuses are always written back, whether the step logged, failed or was already
             ' converted. These updates run outside the insert transaction, so a rollback does not
@@ -146,20 +146,20 @@ Friend Class ConnectivityImportHelper
 
     End Sub
 
-    Private Sub UpdateXTermAndXPathInDatabase(lstXTerm As List(Of CrossTerminal.DTOBasic), lstXPath As List(Of CrossPath.DTOBasic))
+    Private Sub UpdateXTermAndXPathInDatabase(lstXTerm As List(Of DTO.Table.CrossTerminal.DTOBasic), lstXPath As List(Of DTO.Table.CrossPath.DTOBasic))
         ' All CrossTerminal and CrossPath inserts for one cross connect commit together or not at
         ' all.
         Cnx.BeginTransaction()
 
         Try
             'Create XTerm Records            
-            For Each dto In lstXTerm
-                Cnx.ExecutionManager.Insert(dto)
+            For Each xTerm In lstXTerm
+                Cnx.ExecutionManager.Insert(xTerm)
             Next
 
             'Create XPath Records
-            For Each dto In lstXPath
-                Cnx.ExecutionManager.Insert(dto)
+            For Each xPath In lstXPath
+                Cnx.ExecutionManager.Insert(xPath)
             Next
 
             Cnx.CommitTransaction()
@@ -169,7 +169,7 @@ Friend Class ConnectivityImportHelper
         End Try
 
     End Sub
-    Private Sub CreateXTermAndXPathRecords(lstSorted As List(Of ImportGroupHelper), lstXTerm As List(Of CrossTerminal.DTOBasic), lstXPath As List(Of CrossPath.DTOBasic))
+    Private Sub CreateXTermAndXPathRecords(lstSorted As List(Of ImportGroupHelper), lstXTerm As List(Of DTO.Table.CrossTerminal.DTOBasic), lstXPath As List(Of DTO.Table.CrossPath.DTOBasic))
 
         ' CrossTerminal positions start at 1 and follow the group order, for example three groups
         ' give positions 1, 2 and 3.
@@ -177,7 +177,7 @@ Friend Class ConnectivityImportHelper
         For i = 1 To xTermPositionCount
             Dim importGroup = lstSorted(i - 1)
 
-            Dim dbXT As New CrossTerminal.DTOBasic With {
+            Dim dbXT As New DTO.Table.CrossTerminal.DTOBasic With {
                 .GUID = Guid.NewGuid,
                 .CrossConnectGUID = importGroup.CrossConnectGuid,
                 .Position = CShort(i),
@@ -194,7 +194,7 @@ Friend Class ConnectivityImportHelper
                 'create all xpaths in importGroup
                 xPathPositionCount += 1
 
-                Dim dbXP As New CrossPath.DTOBasic With {
+                Dim dbXP As New DTO.Table.CrossPath.DTOBasic With {
                     .GUID = Guid.NewGuid,
                     .ConnectionPathGUID = importRecord.PathGuid,
                     .CrossConnectGUID = importRecord.ImportDataRow.CrossConnectGUID,
@@ -221,11 +221,11 @@ Friend Class ConnectivityImportHelper
     End Sub
 
     Private Function IsPathMultiChannel(pathGuid As Guid) As Boolean
-        Using cmdPath = New DAODataCommand.StandardLoadSingle(Of ConnectionPath.DTOBasic)
+        Using cmdPath = New DAODataCommand.StandardLoadSingle(Of DTO.Table.ConnectionPath.DTOBasic)
             Dim pathDTO = cmdPath.ForceLoadDataByGuid(pathGuid)
-            Using cmdCable = New DAODataCommand.StandardLoadSingle(Of ConnectionGroup.DTOBasic)
+            Using cmdCable = New DAODataCommand.StandardLoadSingle(Of DTO.Table.ConnectionGroup.DTOBasic)
                 Dim cableDTO = cmdCable.ForceLoadDataByGuid(pathDTO.ConnectionGroupGUID)
-                Using cmdCType = New DAODataCommand.StandardLoadSingle(Of ConnectionType.DTOBasic)
+                Using cmdCType = New DAODataCommand.StandardLoadSingle(Of DTO.Table.ConnectionType.DTOBasic)
                     Dim cTypeDTO = cmdCType.ForceLoadDataByGuid(cableDTO.ConnectionTypeGUID)
                     Return cTypeDTO.MultipleChannel
                 End Using
@@ -355,7 +355,7 @@ Friend Class ConnectivityImportHelper
         Return lstSorted
     End Function
 
-    Private Function GroupConnectivity(lstDTOImport As List(Of CrossImportDetail.DTOBasic), lstImport As List(Of ImportGroupHelper)) As Boolean
+    Private Function GroupConnectivity(lstDTOImport As List(Of DTO.Table.CrossImportDetail.DTOBasic), lstImport As List(Of ImportGroupHelper)) As Boolean
 
         For Each drRecord In lstDTOImport
             Dim wasFound As Boolean = False
@@ -386,15 +386,15 @@ Friend Class ConnectivityImportHelper
         Return False
     End Function
 
-    Private Sub UpdateImportRecords(lstDTOImport As List(Of CrossImportDetail.DTOBasic))
-        Using cmdCrossUpdate As New DAODataCommand.StandardUpdate(Of CrossImportDetail.DTOBasic)(Cnx)
+    Private Sub UpdateImportRecords(lstDTOImport As List(Of DTO.Table.CrossImportDetail.DTOBasic))
+        Using cmdCrossUpdate As New DAODataCommand.StandardUpdate(Of DTO.Table.CrossImportDetail.DTOBasic)(Cnx)
             For Each rec In lstDTOImport
                 cmdCrossUpdate.Update(rec)
             Next
         End Using
     End Sub
 
-    Private Sub ChangeImportStatus(lstDTOImport As List(Of CrossImportDetail.DTOBasic), newStatus As CrossImportRawDetail.ImportStatus, changeNotes As Boolean, Optional newNotes As String = Nothing)
+    Private Sub ChangeImportStatus(lstDTOImport As List(Of DTO.Table.CrossImportDetail.DTOBasic), newStatus As DTO.Table.CrossImportRawDetail.ImportStatus, changeNotes As Boolean, Optional newNotes As String = Nothing)
         ' With changeNotes set, Nothing clears the notes rather than leaving the old text.
         If changeNotes AndAlso newNotes Is Nothing Then
             newNotes = String.Empty
@@ -408,7 +408,7 @@ Friend Class ConnectivityImportHelper
         Next
     End Sub
 
-    Private Function LoadSingleCrossImportList(recordGuid As Guid) As List(Of CrossImportDetail.DTOBasic)
+    Private Function LoadSingleCrossImportList(recordGuid As Guid) As List(Of DTO.Table.CrossImportDetail.DTOBasic)
         Dim argTerms = DAODataCommand.ArgsBaseQueryInfo.NewWithLists
         argTerms.SearchGroup.Items.Add(New Search.Item("CrossConnectGUID", "=", recordGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
         ' This order matters. Groups are created in first-seen order, which sets CrossTerminal
@@ -416,7 +416,7 @@ Friend Class ConnectivityImportHelper
         argTerms.OrderByDefaultList.Add(New DAODataCommand.SortItem("Terminal_Position"))
         argTerms.OrderByDefaultList.Add(New DAODataCommand.SortItem("Path_Position"))
 
-        Using cmdXImport As New DAODataCommand.StandardLoadByCriteria(Of CrossImportDetail.DTOBasic)(Cnx, argTerms)
+        Using cmdXImport As New DAODataCommand.StandardLoadByCriteria(Of DTO.Table.CrossImportDetail.DTOBasic)(Cnx, argTerms)
 
             Return cmdXImport.LoadAll
         End Using
@@ -424,7 +424,7 @@ Friend Class ConnectivityImportHelper
 
     Private Function LoadIsAlreadyConverted(recordGuid As Guid) As Boolean
 
-        using cmdXTerm as New DAODataCommand.StandardLoadByRelatedGuid(Of CrossTerminal.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
+        using cmdXTerm as New DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.CrossTerminal.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
             cmdXTerm.SearchGuidFieldName = "CrossConnectGUID"
             dim dto = cmdXTerm.GetNullDTO
             If cmdXTerm.TryLoadFirst(recordGuid, dto) Then
@@ -433,7 +433,7 @@ Friend Class ConnectivityImportHelper
         end using
 
 
-        using cmdXPath as new DAODataCommand.StandardLoadByRelatedGuid(Of CrossPath.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
+        using cmdXPath as new DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.CrossPath.DTOBasic)(Cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
             cmdXPath.SearchGuidFieldName = "CrossConnectGUID"
             dim dto = cmdXPath.GetNullDTO
             if cmdXPath.TryLoadFirst(recordGuid, dto) then
@@ -498,7 +498,7 @@ Friend Class ConnectivityImportHelper
     Private Class ImportGroupHelper
         Implements IEnumerable(Of ImportRecordHelper)
 
-        Public TerminalDTO As Terminal.DTOBasic
+        Public TerminalDTO As DTO.Table.Terminal.DTOBasic
         Public TerminalGuid As Guid
         Public CableGuid As Guid
         Public CrossConnectGuid As Guid
@@ -718,11 +718,11 @@ Friend Class ConnectivityImportHelper
         Public RelatedMultipleGuid As Guid
         Public OutMultipleGuid As Guid
         Public InMultipleGuid As Guid
-        Public ImportDataRow As CrossImportDetail.DTOBasic
+        Public ImportDataRow As DTO.Table.CrossImportDetail.DTOBasic
         Public PathGuid As Guid
         Private CmdHelper As ConnectivityImportHelper
 
-        Public Sub New(dtoImport As CrossImportDetail.DTOBasic, p_helper As ConnectivityImportHelper)
+        Public Sub New(dtoImport As DTO.Table.CrossImportDetail.DTOBasic, p_helper As ConnectivityImportHelper)
             CmdHelper = p_helper
             ImportDataRow = dtoImport
             ' A null path becomes Guid.Empty. Such a row gets no cable and no multiple and never
@@ -789,4 +789,33 @@ Friend Class ConnectivityImportHelper
 
 #End Region
 
+End Class
+
+''' <summary>
+''' Finds the ConnectionMultiple row (terminal appearance) of a terminal on a connection path;
+''' the import uses it to chain a path to the next terminal. The path's rows are loaded through the
+''' helper's connection and the one on the terminal is returned, or Nothing when there is none.
+''' </summary>
+Friend Class ConnectionMultipleLookupCommand
+    Inherits DisposableBase
+
+    Private m_cmdByPath As DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.ConnectionMultiple.DTOBasic)
+
+    Public Sub New(cnx As IConnectionManager)
+        m_cmdByPath = New DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.ConnectionMultiple.DTOBasic)(cnx, DAODataCommand.ArgsBaseQueryInfo.NewWithLists)
+        m_cmdByPath.SearchGuidFieldName = DTO.Table.ConnectionMultiple.SchemaDef.FdConnectionPathGUID
+    End Sub
+
+    Public Function TryLoadData(terminalGuid As Guid, pathGuid As Guid) As DTO.Table.ConnectionMultiple.DTOBasic
+        If terminalGuid = Guid.Empty OrElse pathGuid = Guid.Empty Then Return Nothing
+        For Each multiple As DTO.Table.ConnectionMultiple.DTOBasic In m_cmdByPath.LoadAll(pathGuid)
+            If multiple.TerminalGUID = terminalGuid Then Return multiple
+        Next
+        Return Nothing
+    End Function
+
+    Protected Overrides Sub DoDispose()
+        ObjectHelper.DisposeExistingObject(m_cmdByPath)
+        m_cmdByPath = Nothing
+    End Sub
 End Class

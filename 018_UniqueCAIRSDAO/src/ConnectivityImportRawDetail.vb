@@ -48,7 +48,7 @@ Friend Class ConnectivityImportRawDetail
         With New Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail
             ' Lists sort by import status first, then by cable ANSI name, terminal and pair.
             _Settings.PrimarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Import_Status)
-            _Settings.SecondarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.CableANSIName) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Terminal_Name) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Pair)
+            _Settings.SecondarySortField = .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Connection_Name) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Terminal_Name) & "," & .Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Path_Number)
         End With
 
         _Settings.Displays.InsertUpdate = "ConnectivityImportRawDetail.InsertUpdate"
@@ -73,7 +73,7 @@ Friend Class ConnectivityImportRawDetail
         Dim _schConnectivityImportDetail As New Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail
         ' Uses the default list display, filtered on Cross and ordered by cross connect, site
         ' name and notes.
-        DoList(p_modelState, m_settings.Displays.List, _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross_Site), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.SiteName) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Import_Notes))
+        DoList(p_modelState, m_settings.Displays.List, _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross_Site), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Cross_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Assigned_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Import_Notes))
     End Sub
 
     Protected Overrides Sub DoSummaryList(ByVal p_modelState As Utilities.ModelState)

@@ -506,6 +506,14 @@ Public Class DAOHelper
                 AddSQLExpression(fieldName, [operator], fieldName, parameterValue, parameterDataType, True)
             End If
         End Sub
+
+        ''' <summary>
+        ''' The same as the four-argument form, with the parameter type taken from the value's type
+        ''' (as Search.SearchItem does). The value must not be Nothing.
+        ''' </summary>
+        Public Sub AddSQLExpression(ByVal fieldName As String, ByVal [operator] As String, ByVal parameterValue As Object)
+            AddSQLExpression(fieldName, [operator], parameterValue, Utilities.Search.DBTypeConverter.ConvertToDbType(parameterValue.GetType()))
+        End Sub
         Public Sub AddSQLNullExpression(ByVal fieldName As String, ByVal [operator] As String) Implements ISQLBuilder.AddSQLNullExpression
             AddRawSQLText(fieldName)
             AddRawSQLText(" ")

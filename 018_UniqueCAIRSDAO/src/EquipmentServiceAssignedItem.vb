@@ -1273,7 +1273,7 @@ Public Class EquipmentServiceAssignedItem
         command.AddRawSQLText(schBillCostView.ViewName)
         command.AddWhereClause()
         'Search GUID based on the primary key of the view which is EquipmentServiceMainGUID in the view.
-        command.AddSQLExpression(schBillCostView.Fn(Schema.View.BaseEquipmentAndServicesBelowSafetyStockLevel.Fields.PrimaryKey), "=", billCostGuid, DbType.Guid)
+        command.AddSQLExpression(schBillCostView.Fn(Schema.View.BaseEquipmentAndServicesBelowSafetyStockLevel.Fields.GUID), "=", billCostGuid, DbType.Guid)
 
         Using fn = command.BuildDbCommand(True)
             totalAvailable = Utilities.ConvHelper.TryDecimal(cnx.ExecutionManager.ExecuteScalar(fn), Decimal.Zero)

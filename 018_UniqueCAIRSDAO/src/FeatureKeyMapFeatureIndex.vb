@@ -67,7 +67,7 @@ Public Class FeatureKeyMapFeatureIndex
             Dim searchGroup As New u.Search.Group(SearchOperator.[AND])
             'Generate Feature Key Map Features for the appropriate switch type
             searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Switch_Type.ToString, "=", swType, DbType.Int16))
-            searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Category.ToString, "=", DTO.Table.SwitchFeatureCode.FeatureCategory.FKM_FEATURE, DbType.Byte))
+            searchGroup.AddItemToSearch(New u.Search.Item(CAIRS.Common.Schema.View.FkmFeatureManufacturer.Fields.Category.ToString, "=", DTO.Table.SwitchFeatureCode.FeatureCategory.Key, DbType.Byte))
 
             'By default sort our features by Feature code unless we have an override with field defined in the query string
             Dim orderClause As String = DoList_OrderByClause(modState, "ORDER BY " & CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureCodeFeatureGUID.ToString)

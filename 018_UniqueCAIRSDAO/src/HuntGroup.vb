@@ -131,7 +131,7 @@ Public Class HuntGroup
            dcb.AddRawSQLText("SELECT * From " & grp.ViewName)
            dcb.AddRawSQLText(" WHERE ")
            dcb.AddSQLExpression(grp.Fn(SwitchHuntGroupView.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
-           dcb.AddRawSQLText(" Order By " & grp.Fn(SwitchHuntGroupView.Fields.Name))
+           dcb.AddRawSQLText(" Order By " & grp.Fn(SwitchHuntGroupView.Fields.Hunt_Group_Member))
            da.SelectCommand = dcb.BuildDbCommand
            da.SelectCommand.Connection = cnn
            da.Fill(ds)

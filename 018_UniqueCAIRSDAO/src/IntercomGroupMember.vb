@@ -108,7 +108,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         ' object also use the view schema.
         m_settings.ParentGuidFieldName = Common.Schema.View.IntercomGroupMemberView.Fields.IntercomGroupGUID.ToString
         m_settings.SourceSchema = New Common.Schema.View.IntercomGroupMemberView
-        m_settings.PrimarySortField = Common.Schema.View.IntercomGroupMemberView.Fields.Number__View.ToString
+        m_settings.PrimarySortField = Common.Schema.View.IntercomGroupMemberView.Fields.Directory_Number.ToString
 
         MyBase.DoList(p_modelState)
     End Sub

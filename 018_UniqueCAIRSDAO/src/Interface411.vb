@@ -11,10 +11,10 @@ Public Class Interface411
 
   Dim fldGuid As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.GUID, False)
   Dim fld411Guid As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Interface411GUID, False)
-  Dim fldIndex As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Interface_Index, False)
+  Dim fldIndex As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Sort_Index, False)
   Dim fldTName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Table_Name, False)
   Dim fldFName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Field_Name, False)
-  Dim fldCName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.ColumnName, False)
+  Dim fldCName As String = schColMap.Fn(Common.Schema.Interface411_ColumnMapping.Fields.Custom_Name, False)
 #End Region
 
 #Region "Constructor"
@@ -25,7 +25,7 @@ Public Class Interface411
   Private Shared Function GetSettings() As DAOBaseHelper
     Dim storedSettings As New DAOBaseHelper(New Common.Actions.Interface411, "Interface 411")
     storedSettings.SourceSchema = New Schema.Interface411
-    storedSettings.PrimarySortField = Schema.Interface411.Fields.NAME.ToString
+    storedSettings.PrimarySortField = Schema.Interface411.Fields.Template_Name.ToString
     storedSettings.Displays.InsertUpdate = "Interface411.InsertUpdate"
     storedSettings.Displays.List = "Interface411.List"
     Return storedSettings

@@ -59,7 +59,7 @@ Public Class NetworkDevice
         Dim l_NetworkDeviceGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
         ' Connectivity for the device in GUID is loaded into a fresh model and returned under
         ' CustomDTOValue.
-        Dim l_model As New Model.MultipleConnectivityModel
+        Dim l_model As New Framework.Connectivity.Model.MultipleConnectivityModel
         Unique.Framework.Connectivity.Data.ConnectivityLoader.LoadNetwork(l_model, l_NetworkDeviceGUID)
         p_modelState.HashTable("CustomDTOValue") = l_model
 

@@ -186,11 +186,11 @@ Public Class NumberPlan
         ' the loop carries on. A record in any other state is only marked in sync.
         For i As Integer = 0 To results.Rows.Count - 1
             Try
-                If CInt(results.Rows(i).Item("Record_State")) = Schema.SwitchSyncProject.RecordStates.InCAIRSnotInSwitch Then
+                If CInt(results.Rows(i).Item("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch Then
                     DoNotInCAIRS(results.Rows(i), switchGuid)
-                ElseIf CInt(results.Rows(i).Item("Record_State")) = Schema.SwitchSyncProject.RecordStates.InSwitchNotInCAIRS Then
+                ElseIf CInt(results.Rows(i).Item("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS Then
                     DoNotInSwitch(results.Rows(i))
-                ElseIf CInt(results.Rows(i).Item("Record_State")) = Schema.SwitchSyncProject.RecordStates.Conflict Then
+                ElseIf CInt(results.Rows(i).Item("Record_State")) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync Then
                     DoOutOfSync(results.Rows(i))
                 End If
                 ' Inside the Try, so a failure while marking the record also takes the error
@@ -304,7 +304,7 @@ Public Class NumberPlan
         builder.AddRawSQLText("INSERT INTO NumberPlanSwitchAssociation VALUES (")
         builder.AddSQLParameter(Schema.NumberPlanSwitchAssociation.Fields.NumberPlanGUID.ToString, numberPlanGuid, DbType.Guid)
         builder.AddCommaToSQLText()
-        builder.AddSQLParameter(Schema.NumberPlanSwitchAssociation.Fields.SwitchDataCAIRSGUID.ToString, switchGuid, DbType.Guid)
+        builder.AddSQLParameter(Schema.NumberPlanSwitchAssociation.Fields.SwitchGUID.ToString, switchGuid, DbType.Guid)
         builder.AddRawSQLText(")")
         Dim intRtn As Integer = dh.DB.ExecuteNonQuery(builder.BuildDbCommand(True))
     End Sub

@@ -387,7 +387,7 @@ Public Class NumberPlanListing
             dcRange.Caption = Replace(dcRange.ColumnName, "_", Space(1))
             hidden = False
             Select Case dcRange.ColumnName
-                Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.ObjectID, False) _
+                Case schRange.Fn(Schema.NumberPlanRangeOverview.Fields.GUID, False) _
                   , schRange.Fn(Schema.NumberPlanRangeOverview.Fields.NumberPlanGUID, False)
                     ' ObjectID and the plan GUID are hidden; every other column is shown.
                     hidden = True
@@ -466,11 +466,11 @@ Public Class NumberPlanListing
         For counter As Integer = 0 To recordsToSync
             Try
                 ' Rows whose state matches none of the three cases are still marked in sync.
-                If CType(dtNumberList.Rows(counter).Item("Record_State"), Integer) = Schema.view.SwitchRecordComparison.RecordStates.DoNotInCairs Then
+                If CType(dtNumberList.Rows(counter).Item("Record_State"), Integer) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS Then
                     DoNotInCAIRS(dtNumberList.Rows(counter))
-                ElseIf CType(dtNumberList.Rows(counter).Item("Record_State"), Integer) = Schema.view.SwitchRecordComparison.RecordStates.DoNotInSwitch Then
+                ElseIf CType(dtNumberList.Rows(counter).Item("Record_State"), Integer) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch Then
                     DoNotInSwitch(dtNumberList.Rows(counter))
-                ElseIf CType(dtNumberList.Rows(counter).Item("Record_State"), Integer) = Schema.view.SwitchRecordComparison.RecordStates.OutOfSync Then
+                ElseIf CType(dtNumberList.Rows(counter).Item("Record_State"), Integer) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Out_Of_Sync Then
                     DoOutOfSync(dtNumberList.Rows(counter))
                 End If
                 ' Reached only when the handler returned without throwing.

@@ -24,7 +24,7 @@ Public Class PortAvailableBySwitchAndSite
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim modState As New DAOBase.DAOBaseHelper("Port Available", DAOBase.DAOBaseHelper.Options.None)
-        modState.PrimarySortField = ViewSchema.PortAvailableBySwitchAndSite.Fields.Label.ToString
+        modState.PrimarySortField = ViewSchema.PortAvailableBySwitchAndSite.Fields.Port_Name.ToString
         modState.SourceSchema = New ViewSchema.PortAvailableBySwitchAndSite
         modState.ParentGuidFieldName = ViewSchema.PortAvailableBySwitchAndSite.Fields.CrossConnectGUID.ToString
 
@@ -93,7 +93,7 @@ Public Class PortAvailableBySwitchAndSite
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid))
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SiteGUID.ToString, "=", siteGUID, DbType.Guid))
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Reserved.ToString, "=", False, DbType.Boolean))
-        sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Category.ToString, "=", category, DbType.Int32))
+        sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Card_Type.ToString, "=", category, DbType.Int32))
 
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.GUID.ToString, "=", portGUID, DbType.Guid))
 
@@ -128,8 +128,8 @@ Public Class PortAvailableBySwitchAndSite
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid))
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SiteGUID.ToString, "=", siteGUID, DbType.Guid))
         sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Reserved.ToString, "=", False, DbType.Boolean))
-        sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Category.ToString, "=", category, DbType.Int32))
-        sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Label.ToString, "=", portSearch, DbType.String))
+        sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Card_Type.ToString, "=", category, DbType.Int32))
+        sg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Port_Name.ToString, "=", portSearch, DbType.String))
 
         m_settings.Displays.List = "PortAvailableBySwitchAndSite.List.Tree"
 
@@ -143,8 +143,8 @@ Public Class PortAvailableBySwitchAndSite
             sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid))
             sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SiteGUID.ToString, "=", siteGUID, DbType.Guid))
             sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Reserved.ToString, "=", False, DbType.Boolean))
-            sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Category.ToString, "=", category, DbType.Int32))
-            sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Label.ToString, "=", portSearch, DbType.String))
+            sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Card_Type.ToString, "=", category, DbType.Int32))
+            sgSwitch.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Port_Name.ToString, "=", portSearch, DbType.String))
 
             ' The filters match the first search. Only the display key differs.
             m_settings.Displays.List = "PortAssignedBySwitchAndSite.List"
@@ -226,8 +226,8 @@ Public Class PortAvailableBySwitchAndSite
         swSg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.SiteGUID.ToString, "=", parmSiteGUID, DbType.Guid))
         swSg.AddItemToSearch(New Item(ViewSchema.PortAvailableBySwitchAndSite.Fields.Reserved.ToString, "=", False, DbType.Boolean))
 
-        Dim fnCardType As String = ViewSchema.PortAvailableBySwitchAndSite.Fields.Category.ToString
-        Dim fnMultiModeOption As String = ViewSchema.PortAvailableBySwitchAndSite.Fields.ProxyPortMMServiceType.ToString
+        Dim fnCardType As String = ViewSchema.PortAvailableBySwitchAndSite.Fields.Card_Type.ToString
+        Dim fnMultiModeOption As String = ViewSchema.PortAvailableBySwitchAndSite.Fields.Multi_Mode_Service_Type.ToString
 
         ' Adds the category as a nested OR group, so proxy ports can match besides the exact
         ' category.
@@ -366,7 +366,7 @@ Public Class PortAvailableBySwitchAndSite
                 'don't allow
             ElseIf sb.Contains(ViewSchema.PortAvailableBySwitchAndSite.Fields.Reserved.ToString) Then
                 'don't allow
-            ElseIf sb.Contains(ViewSchema.PortAvailableBySwitchAndSite.Fields.Category.ToString) Then
+            ElseIf sb.Contains(ViewSchema.PortAvailableBySwitchAndSite.Fields.Card_Type.ToString) Then
                 'don't allow
             ElseIf sb.Contains(ViewSchema.PortAvailableBySwitchAndSite.Fields.PortGroupGUID.ToString) Then
                 'don't allow
@@ -419,10 +419,10 @@ Public Class PortAvailableBySwitchAndSite
         builder.AddRawSQLText(" AND ")
         builder.AddSQLExpression(ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.Reserved.ToString, "=", False, DbType.Boolean)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.Category.ToString, "=", category, DbType.Byte)
+        builder.AddSQLExpression(ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.Card_Type.ToString, "=", category, DbType.Byte)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.ProxyPortMMServiceType.ToString, "=", False, DbType.Boolean)
-        builder.AddRawSQLText(" ORDER BY " & ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.Label.ToString)
+        builder.AddSQLExpression(ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.Multi_Mode_Service_Type.ToString, "=", False, DbType.Boolean)
+        builder.AddRawSQLText(" ORDER BY " & ViewSchema.PortAvailBySwitchAndSite_Unrsrv.Fields.Port_Name.ToString)
 
         Return builder.BuildDbCommand(True)
     End Function

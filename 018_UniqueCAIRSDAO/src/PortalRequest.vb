@@ -17,7 +17,7 @@ Public Class PortalRequest : Inherits DAOBase
   Private Shared Function Settings() As DAOBaseHelper
     Dim helper As DAOBaseHelper = New DAOBaseHelper(New Common.Actions.PortalRequest, "Request")
     ' The default sort puts the most recently entered requests first.
-    helper.PrimarySortField = String.Concat(Common.Schema.View.WorkProjectFullApprovalStatus.Fields.WorkProjectEnteredDate.ToString, " DESC")
+    helper.PrimarySortField = String.Concat(Common.Schema.View.WorkProjectFullApprovalStatus.Fields.Open_Date.ToString, " DESC")
     helper.SourceSchema = New Common.Schema.WorkProject
     helper.Displays.InsertUpdate = "WorkOrderProject.InsertUpdate"
     helper.Displays.List = "WorkOrderProject.List"

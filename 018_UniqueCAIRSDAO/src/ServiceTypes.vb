@@ -98,7 +98,7 @@ Public Class FeatureKeyMap
                 retDs = MyBase.DoList_WithSearch(modState, search)
 
             Else
-                retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMap.List", m_UserPrivs, Nothing, Nothing, modState)
+                retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMap.List", m_UserPrivs, CType(Nothing, String), Nothing, modState)
             End If
 
             ' Hashtable.Add throws if "DataSet" is already present. The catch below then
@@ -122,7 +122,7 @@ Public Class FeatureKeyMap
 
         Try
             Dim retDs As DataSet
-            retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", privs, Nothing, Nothing, Nothing)
+            retDs = dbHelper.BuildDisplayDataByUserPrivileges("FeatureKeyMapFeatureIndex.List", privs, CType(Nothing, String), Nothing, Nothing)
 
             modelState.HashTable.Add("DataSet", retDs)
         Catch ex As Exception

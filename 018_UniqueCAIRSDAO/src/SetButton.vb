@@ -129,7 +129,7 @@ Public Class SetButton
         For Each discrepancy As KeyMapDiscrepancy In keyMapDiscepancies
             Dim r As DataRow = dt.NewRow()
             ' The AHACode column receives the key map button number of the unmatched entry.
-            r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.AHACode, False)) = discrepancy.ThisKeyIndex.ButtonNumber
+            r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.Button_Number, False)) = discrepancy.ThisKeyIndex.ButtonNumber
             Dim thisFeature As String = DoListFeatureKeyMapDiscrepancies_GetFeatureByGUID(discrepancy.ThisKeyIndex.FeatureGUID)
             r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.Feature_Name, False)) = thisFeature
             ' Discrepancies are added set by set, so consecutive rows usually share a port.
@@ -139,7 +139,7 @@ Public Class SetButton
                 lastPortGUID = discrepancy.ThisSet.PortGUID
                 lastSet = DoListFeatureKeyMapDiscrepancies_GetPortByGUID(lastPortGUID)
             End If
-            r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.Set_, False)) = lastSet
+            r(table.Fn(Schema.InMemory.SetKeyMapDiscrepancy.Fields.Port_Number, False)) = lastSet
             dt.Rows.Add(r)
         Next
 

@@ -71,7 +71,7 @@ Private Function GetPickListCommand(dao As DAOHelper, switchType As Integer) As 
     builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.guid, True) & ", ")
     builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.Guid, True) & " AS SetTypeBySwitchTypeGuid, ")
     builder.AddRawSQLText(setDeviceBySwitchTypeSchema.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True) & ", ")
-    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.CategoryGUID, True) & ", ")
+    builder.AddRawSQLText(setDeviceSetSchema.Fn(Common.Schema.SetType.Fields.Set_Category, True) & ", ")
     builder.AddRawSQLText(setDeviceImageSchema.Fn(Common.Schema.SetTypeImage.Fields.Set_Image, True))
     ' The inner joins drop any set type that lacks an image row or a link row for the requested
     ' switch type.
@@ -138,7 +138,7 @@ Private Function GetAvailableSwitchesCommand(doHelper As DAOHelper, privs As Pri
         'add the user profiles, if applicable
         userGroups = New Search.Group(SearchOperator.Or)
         ' With profiles, one equality per profile is added and they are combined with OR.
-        GroupItem = profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.AlphaRegionGUID, False)
+        GroupItem = profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.ProfileGUID, False)
 
         ' loop through the user profiles and get the search 
         For Each prof As Unique.Framework.Security.Model.ProfilePrivileges In privs.ProfileList
@@ -149,8 +149,8 @@ Private Function GetAvailableSwitchesCommand(doHelper As DAOHelper, privs As Pri
     Else
         ' With no profiles a WHERE clause is still added, so the switch query never runs without a
         ' filter.
-        builder.AddRawSQLText(" WHERE " & profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.AlphaRegionGUID, True) & "=")
-        builder.AddSQLParameter(profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.AlphaRegionGUID, False), Guid.Empty, DbType.Guid)
+        builder.AddRawSQLText(" WHERE " & profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.ProfileGUID, True) & "=")
+        builder.AddSQLParameter(profileSwitchSchema.Fn(ProfileSwitchAssociation.Fields.ProfileGUID, False), Guid.Empty, DbType.Guid)
     End If
 
     Return builder.BuildDbCommand
@@ -416,7 +416,7 @@ Private Function GetButtonsCommand(dao As DAOHelper, setGuid As Object) As Syste
     builder.AddRawSQLText(setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGuid, False) & " = ")
     builder.AddSQLParameter(setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.SetTypeGuid, False), setGuid, DbType.Guid)
     ' Buttons come back ordered by Key, and virtual buttons are ordered by Line and then Key.
-    builder.AddRawSQLText(" ORDER BY " & setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.Key, False) & " ASC")
+    builder.AddRawSQLText(" ORDER BY " & setDeviceButtonSchema.Fn(Common.Schema.SetTypeButton.Fields.Physical_Button_Number, False) & " ASC")
 
     GetButtonsCommand = builder.BuildDbCommand
 End Function
@@ -442,7 +442,7 @@ Private Function GetVirtualsCommand(dao As DAOHelper, setBySwitchGuid As Object)
     builder.AddRawSQLText("SELECT * FROM " & setDeviceVirtualSchema.TableName & " WHERE ")
     builder.AddRawSQLText(setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False) & "=")
     builder.AddSQLParameter(setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid, False), setBySwitchGuid, DbType.Guid)
-    builder.AddRawSQLText(" ORDER BY " & setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.Line, False) & " asc, " & setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.Key, False) & " ASC")
+    builder.AddRawSQLText(" ORDER BY " & setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.Group_Number, False) & " asc, " & setDeviceVirtualSchema.Fn(Common.Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False) & " ASC")
 
     GetVirtualsCommand = builder.BuildDbCommand
 End Function
@@ -532,9 +532,9 @@ Friend Function GetMinOrMaxKeyForSet(setTypeGuid As Guid, switchType As Integer,
         ' Reset clears the builder so it can be reused for the second query.
         builder.Reset()
         If maxKEY Then
-            builder.AddRawSQLText(String.Format("SELECT MAX({0}) FROM {1} WHERE ", virtualButtonSchema.Fn(Schema.SetTypeVirtualButton.Fields.Key), virtualButtonSchema.TableName))
+            builder.AddRawSQLText(String.Format("SELECT MAX({0}) FROM {1} WHERE ", virtualButtonSchema.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number), virtualButtonSchema.TableName))
         Else
-            builder.AddRawSQLText(String.Format("SELECT MIN({0}) FROM {1} WHERE ", virtualButtonSchema.Fn(Schema.SetTypeVirtualButton.Fields.Key), virtualButtonSchema.TableName))
+            builder.AddRawSQLText(String.Format("SELECT MIN({0}) FROM {1} WHERE ", virtualButtonSchema.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number), virtualButtonSchema.TableName))
         End If
         builder.AddSQLExpression(virtualButtonSchema.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid), "=", setBySwitchTypeGuid, DbType.Guid)
 

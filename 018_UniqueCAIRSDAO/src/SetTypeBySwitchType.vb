@@ -26,7 +26,7 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
             .PrimaryKeyName = Common.Schema.SetTypeBySwitchType.Fields.guid.ToString
             ' Rows link to a parent through Ambiguous_GUID. The virtual-button list below
             ' passes this value on to each child query.
-            .ParentGuidFieldName = Common.Schema.SetTypeBySwitchType.Fields.Ambiguous_GUID.ToString
+            .ParentGuidFieldName = Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID.ToString
             .Displays.InsertUpdate = "SetTypeBySwitchType.InsertUpdate"
             .Displays.List = "SetTypeBySwitchType.InsertUpdate"
         End With
@@ -73,15 +73,15 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
         For Each l_row As DataRow In l_datatable.Rows
 
             'setup the new ModelState
-            l_modelState = New ModelState(Common.Actions.SetTypeVirtualButton.List.Key)
+            l_modelState = New ModelState(Common.Actions.SetTypeVirtualButton.List)
             ' A fresh ModelState per row keeps these Add calls from clashing with keys added
             ' for earlier rows.
             l_modelState.HashTable.Add("GUID", l_row.Item(Schema.SetTypeBySwitchType.Fields.guid.ToString))
-            l_modelState.HashTable.Add("Ambiguous_GUID", l_row.Item(Schema.SetTypeBySwitchType.Fields.Ambiguous_GUID.ToString))
+            l_modelState.HashTable.Add("Ambiguous_GUID", l_row.Item(Schema.SetTypeBySwitchType.Fields.SetTypeGUID.ToString))
 
             ' The buttons come back sorted by row, then position, then column.
-            Dim l_orderByClause As String = "ORDER BY " & l_schema.Fn(Schema.SetTypeVirtualButton.Fields.button_row) & "," _
-                                          & l_schema.Fn(Schema.SetTypeVirtualButton.Fields.position) & "," _
+            Dim l_orderByClause As String = "ORDER BY " & l_schema.Fn(Schema.SetTypeVirtualButton.Fields.Group_Number) & "," _
+                                          & l_schema.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number) & "," _
                                           & l_schema.Fn(Schema.SetTypeVirtualButton.Fields.button_column)
             l_modelState.HashTable.Add("OrderByClause", l_orderByClause)
 
@@ -112,7 +112,7 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
         Dim l_dataset As DataSet
 
         search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeBySwitchType.Fields.SwitchType.ToString, _
-                                                                      Unique.Utilities.Search.SearchOperator.Equals, _
+                                                                      "=", _
                                                                       l_switchtype, _
                                                                       DbType.Int32))
 
@@ -143,7 +143,7 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
         b.AddRawSQLText(" WHERE ")
         b.AddSQLExpression(l_schema.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType), "=", switchType, DbType.Byte)
         b.AddRawSQLText(" AND (")
-        b.AddSQLExpression(l_schema.Fn(Schema.SetTypeBySwitchType.Fields.Ambiguous_GUID), "=", setTypeGUID, DbType.Guid)
+        b.AddSQLExpression(l_schema.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID), "=", setTypeGUID, DbType.Guid)
         b.AddRawSQLText(" )")
         Return b.BuildDbCommand()
     End Function

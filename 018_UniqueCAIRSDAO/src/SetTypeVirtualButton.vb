@@ -22,12 +22,12 @@ Public Class SetTypeVirtualButton : Inherits DAOBase
 
             .SourceSchema = New Common.Schema.SetTypeVirtualButton
             .PrimaryKeyName = Common.Schema.SetTypeVirtualButton.Fields.guid.ToString
-            .ParentGuidFieldName = Common.Schema.SetTypeVirtualButton.Fields.Ambiguous_GUID.ToString
+            .ParentGuidFieldName = Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString
             ' Deletes are keyed on the parent guid field, not on the primary key.
             .DeleteFieldName = .ParentGuidFieldName
             ' Default sort is row, then column. SetTypeBySwitchType supplies its own order,
             ' which adds position between the two.
-            .PrimarySortField = Common.Schema.SetTypeVirtualButton.Fields.button_row.ToString
+            .PrimarySortField = Common.Schema.SetTypeVirtualButton.Fields.Group_Number.ToString
             .SecondarySortField = Common.Schema.SetTypeVirtualButton.Fields.button_column.ToString
             .UpdateActionAllowsAllChanges = True
             .Displays.InsertUpdate = "SetTypeVirtualButton.InsertUpdate"
@@ -69,8 +69,8 @@ Public Class SetTypeVirtualButton : Inherits DAOBase
 
         For Each l_row As DataRow In l_datatable.Rows
 
-            search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeVirtualButton.Fields.Ambiguous_GUID.ToString, _
-                                                                          Unique.Utilities.Search.SearchOperator.Equals, _
+            search_group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString, _
+                                                                          "=", _
                                                                           l_row.Item(Schema.SetTypeBySwitchType.Fields.guid.ToString), _
                                                                           DbType.Guid))
 
@@ -119,7 +119,7 @@ Public Class SetTypeVirtualButton : Inherits DAOBase
         b.AddRawSQLText(" WHERE ")
         'Since the GUID is assigned to the object in the Business Method
         'this segment will need to be overridded because we wont be go off of the primary key in this situation
-        b.AddSQLExpression(l_schema.Fn(Schema.SetTypeVirtualButton.Fields.Ambiguous_GUID), "=", setTypeBySwitchTypeGUID, DbType.Guid)
+        b.AddSQLExpression(l_schema.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID), "=", setTypeBySwitchTypeGUID, DbType.Guid)
         Return b.BuildDbCommand
     End Function
 

@@ -670,7 +670,7 @@ Public Class Switch
         ' An empty requestGuid returns every row of the table.
         If requestGuid <> Nothing Then
             builder.AddRawSQLText(" where ")
-            builder.AddSQLExpression(sch.Fn(Schema.SwitchRequestReturnValue.Fields.RowId), "=", requestGuid, DbType.Guid)
+            builder.AddSQLExpression(sch.Fn(Schema.SwitchRequestReturnValue.Fields.RequestGUID), "=", requestGuid, DbType.Guid)
         End If
         Return builder.BuildDbCommand
     End Function

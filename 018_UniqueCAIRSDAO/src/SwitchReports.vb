@@ -254,11 +254,11 @@ Public Class SwitchReports
             Dim ds As DataSet
             ' RemoteDN and SetDevice read already-parsed tables; all other names parse the
             ' stored raw file.
-            If reportName = Common.SwitchReports.SwitchReportNames.DiagnosticLowerRemoteDN.ToString Then
+            If reportName = Common.SwitchReports.SwitchReportNames.EWSD_Parsed_RemoteDN.ToString Then
                 'bug22924 -get remoteDn report data
                 ds = GetParasedRemoteDNReportData(reportName, tmpArgs.SwitchGuid)
 
-            ElseIf reportName = Common.SwitchReports.SwitchReportNames.ManmachineRecentSetDevice.ToString Then
+            ElseIf reportName = Common.SwitchReports.SwitchReportNames.EWSD_Parsed_SetDevice.ToString Then
                 ds = GetParasedSetDeviceReportData(reportName, tmpArgs.SwitchGuid)
 
             Else

@@ -148,11 +148,11 @@ End Function
             Try
                 ' States that match no branch make no changes, but the row is still marked in
                 ' sync below.
-                If CType(dt.Rows(i).Item("Record_State"), SyncState) = SyncState.OutOfCAIRS Then
+                If CType(dt.Rows(i).Item("Record_State"), DTO.Table.SwitchSyncProject.SwitchSyncRecordState) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_CAIRS Then
                     DoNotInCAIRS(dt.Rows(i))
-                ElseIf CType(dt.Rows(i).Item("Record_State"), SyncState) = SyncState.OutOfSwitch Then
+                ElseIf CType(dt.Rows(i).Item("Record_State"), DTO.Table.SwitchSyncProject.SwitchSyncRecordState) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch Then
                     DoNotInSwitch(dt.Rows(i))
-                ElseIf CType(dt.Rows(i).Item("Record_State"), SyncState) = 1 Then
+                ElseIf CType(dt.Rows(i).Item("Record_State"), DTO.Table.SwitchSyncProject.SwitchSyncRecordState) = 1 Then
                     DoOutOfSync(dt.Rows(i))
                 End If
 

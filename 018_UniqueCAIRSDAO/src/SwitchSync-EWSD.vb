@@ -520,7 +520,7 @@ Partial Public Class SwitchSync
     Dim switchGUID As Guid = drSwitchSync_EWSD_SetDevice.Item(sw_setdev.Fn(Schema.SwitchSync_EWSD_SetDevice.Fields.SwitchGUID))
 
     Dim syncType As Byte = Schema.DataSync.EWSDSyncType.Set_Device_Sync
-    Dim switchType As Byte = UpdateSwitchSyncLog.SwitchType.EWSD_Table
+    Dim switchType As Byte = DTO.Table.Switch.SwitchType.EWSD
 
     p_modelState.HashTable("switchType") = switchType
 

@@ -78,7 +78,7 @@ Partial Public Class SwitchSync
         ' This condition is kept in its own parentheses after AND, so it stays grouped with
         ' the DirectoryLine.SetGUID test regardless of what the builder emits for a null
         ' value.
-        ocb.AddSQLExpression(tblNumberPlanLayout.Fn(Schema.DirectoryLine.Fields.SetGUID, False), " IS ", DBNull.Value, DbType.Guid)
+        ocb.AddSQLExpression(tblNumberPlanLayout.Fn(Schema.DirectoryLine.Fields.SetButtonGUID, False), " IS ", DBNull.Value, DbType.Guid)
         ocb.AddRawSQLText(")")
 
         command = ocb.BuildDbCommand(True)
@@ -102,7 +102,7 @@ Partial Public Class SwitchSync
         ' two must not be confused when editing.
         ocb.AddSQLExpression(tblSetButton.Fn(Schema.SetButton.Fields.SetGUID, False), "=", setGUID, DbType.Guid)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblNumberPlanLayout.Fn(Schema.DirectoryLine.Fields.SetGUID, False), " IS ", DBNull.Value, DbType.Guid)
+        ocb.AddSQLExpression(tblNumberPlanLayout.Fn(Schema.DirectoryLine.Fields.SetButtonGUID, False), " IS ", DBNull.Value, DbType.Guid)
         ocb.AddRawSQLText(")")
 
 

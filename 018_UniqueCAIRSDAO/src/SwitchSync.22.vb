@@ -68,7 +68,7 @@ Partial Public Class SwitchSync
 
     'Delete
 
-    Dim reportStatusCode As Byte = Unique.Common.Enums.EnumReportStatusCode.Updated
+    Dim reportStatusCode As Byte = DTO.Table.SwitchRequest.ProcessStatus.SwitchUpdated
 
     p_modelState.HashTable.Item("StatusCode") = DTO.Table.SwitchRequest.ProcessStatus.SwitchUpdated
     p_modelState.HashTable.Item("RequestDetails") = "Manual"

@@ -310,7 +310,7 @@ Partial Public Class SwitchSync
 
         Dim lSetTypeGuid As Object
         Dim lDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
-        Using lcmd As DbCommand = GetSetTypeBySwitchType_SwitchTypeCommand(lDAOHelper, Switches.SwitchTypes.Speed_Dial)
+        Using lcmd As DbCommand = GetSetTypeBySwitchType_SwitchTypeCommand(lDAOHelper, DTO.Table.Switch.SwitchType.EWSD)
             lSetTypeGuid = lDAOHelper.DB.ExecuteScalar(lcmd)
         End Using
 

@@ -284,4 +284,29 @@ Partial Public Class SwitchSync
 
 #End Region
 
+#Region "Set sync status codes"
+    ''' <summary>
+    ''' Status of a SwitchSync_EWSD_SetDevice row in the set sync review. The Status column also
+    ''' holds the comparison results (DataSync.SwitchDataStatus, 0 to 7); no stored value is shown
+    ''' for these, so they take the next values that enum does not use.
+    ''' </summary>
+    Private Enum encodeEventStatus As Byte
+        OpenForProcessing = 8
+        Completed = 9
+    End Enum
+
+    ''' <summary>A set device row whose port is filled from the switch (same Status column).</summary>
+    Private Enum encodeStatusOfSetDevice As Byte
+        Populated = 10
+    End Enum
+
+    ''' <summary>
+    ''' SetType_int holds Set_Category codes (SetType.CategoryType, 0 to 21). DKPort, the port-level
+    ''' device, takes the next free code, so every stored category counts as a set below it.
+    ''' </summary>
+    Private Enum encodeSetDeviceType As Byte
+        DKPort = 22
+    End Enum
+#End Region
+
 End Class

@@ -25,6 +25,13 @@ Partial Public Class SwitchSync
 		Inherits ComparisonBase
 
 		''' <summary>
+		''' External (switch report) name an association row carries when its design element is only
+		''' registered for comparison and adds no options. No caller shows the text; the constant's own name
+		''' is used.
+		''' </summary>
+		Private Const IGNORE_DESIGN_ELEMENT As String = "IGNORE_DESIGN_ELEMENT"
+
+		''' <summary>
 		''' Returns every button row of the given switch, with the command timeout taken from
 		''' DisplayBuilder.
 		''' </summary>

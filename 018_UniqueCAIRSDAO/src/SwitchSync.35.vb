@@ -428,7 +428,7 @@ Partial Public Class SwitchSync
       ''' </summary>
       Private Function GetCorGuid(ByVal cor As String, ByVal switchGuid As Guid) As Guid
          Dim value As Guid = GetGuidValueBySwitch(cor, switchGuid, "SwitchClassOfRestriction",
-                                                  Unique.CAIRS.Common.Schema.SwitchClassOfRestriction.Fields.SwitchClassOfRestrictionId.ToString)
+                                                  Unique.CAIRS.Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString)
          If value = Guid.Empty Then
             value = Guid.NewGuid
             Dim mi As New Unique.CAIRS.DAO.SwitchClassOfRestriction

@@ -419,13 +419,13 @@ Partial Public Class SwitchSync
         If switchType = DTO.Table.Switch.SwitchType.EWSD Then
             If syncType = Schema.DataSync.EWSDSyncType.Set_Device_Sync Then
                 reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Full_Switch_Dump.ToString
-            ElseIf syncType = Enums.SwitchSyncType.REMOTEDN Then
+            ElseIf syncType = Schema.DataSync.EWSDSyncType.REMOTEDN Then
                 reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Parsed_RemoteDN.ToString
             ElseIf syncType = Schema.DataSync.EWSDSyncType.FKM_Sync Then
                 reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_Feature_Key_Map.ToString
             ElseIf syncType = Schema.DataSync.EWSDSyncType.Hunt_Group_Sync Then
                 reportName = Unique.CAIRS.Common.SwitchReports.SwitchReportNames.EWSD_MultiLine_Hunt_Group.ToString
-            ElseIf syncType = Enums.SwitchSyncType.HUNTGROUPPILOT Then
+            ElseIf syncType = Schema.DataSync.EWSDSyncType.HUNTGROUPPILOT Then
             Else
                 Throw New UniqueException("Sync Type not implemented.")
             End If

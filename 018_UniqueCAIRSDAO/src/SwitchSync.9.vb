@@ -125,7 +125,7 @@ Partial Public Class SwitchSync
             .AddRawSQLText(" AND ")
             ' Only set types whose CategoryType is Feature are returned. The enum is sent as
             ' Int32, so its underlying value must match the value stored in the column.
-            .AddSQLExpression(setType.Fn(CAIRS.Common.Schema.SetType.Fields.Set_Category, False), " = ", CAIRS.Common.Schema.SetType.Set_Category.Feature, DbType.Int32)
+            .AddSQLExpression(setType.Fn(CAIRS.Common.Schema.SetType.Fields.Set_Category, False), " = ", CAIRS.Common.Schema.SetType.CategoryType.Feature, DbType.Int32)
             Return .BuildDbCommand()
         End With
     End Function

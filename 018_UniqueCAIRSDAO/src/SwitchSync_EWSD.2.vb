@@ -305,7 +305,7 @@ Partial Public Class SwitchSync
         drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = True
         drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Notes, False)) = ""
         Dim tmpSwitchGuid As Guid = drSwitchSyncDataHuntGroup.Item(objSwitchSyncDataHuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False))
-        Dim syncType As Byte = DTO.SwitchHuntGroup.SyncType.HuntGroupData
+        Dim syncType As Byte = Common.Schema.DataSync.EWSDSyncType.Hunt_Group_Sync
         ' The switch type is fixed at 1 here, whereas the sync pass reads it from the switch
         ' row.
         Dim switchType As Byte = 1

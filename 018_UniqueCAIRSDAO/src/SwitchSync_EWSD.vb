@@ -201,14 +201,14 @@ Partial Public Class SwitchSync
                     Dim siteName As String = ""
                     If dtSite.Rows.Count > 0 Then
                         Dim rSite As DataRow = dtSite.Rows(0)
-                        siteName = CType(rSite(newSite.Fn(Schema.Site.Fields.SiteConcatenated)), String)
+                        siteName = CType(rSite(newSite.Fn(Schema.Site.Fields.Site)), String)
                     End If
 
                     ' Create the message string
                     If delete Then
                         l_message = "DELETED RECORD: "
                     End If
-                    l_message = l_message & Schema.Site.Fields.SiteConcatenated.ToString() & " = " & siteName
+                    l_message = l_message & Schema.Site.Fields.Site.ToString() & " = " & siteName
                     l_message = l_message & ", " & Schema.View.SwitchSyncNSetDeviceList.Fields.SiteType.ToString() & " = " & siteType
                     l_message = l_message & ", " & Schema.View.SwitchSyncNSetDeviceList.Fields.Directory_Number.ToString() & " = " & DN
                     l_message = l_message & ", " & Schema.SetType.Fields.Set_Type_Name.ToString() & " = " & setTypeName

@@ -220,10 +220,10 @@ Public Class TollTicketsCallRecordsUpdate
                     ' The connect time comes from the detail and the close time from the main
                     ' ticket's ReceivedDate, so the match window runs from the detail's opening to
                     ' the main ticket's receipt.
-                    drDetail(DetailRecord.UTC_Connect_DateTime.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTCOpeningTime, False))
+                    drDetail(DetailRecord.UTC_Connect_DateTime.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTC_Connection_Made_TimeStamp, False))
                     drDetail(DetailRecord.UTC_Closed_DateTime.ToString) = closeDateTime
                     WriteLogMessage("Common data record: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.Called_Number, False)).ToString & _
-                                    " Open: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTCOpeningTime, False)).ToString & _
+                                    " Open: " & drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.UTC_Connection_Made_TimeStamp, False)).ToString & _
                                     " Close: " & closeDateTime.ToString, "ProcessRegularTollTicket", "Toll Tickets")
                     drDetail(DetailRecord.If_Conference_Is_Detail.ToString) = IfConferenceIsDetail.NotConference
                     drDetail(DetailRecord.Record_To_Update_Guid.ToString) = drTollRow(objDetail.Fn(Schema.TollTicketDetail.Fields.GUID, False))

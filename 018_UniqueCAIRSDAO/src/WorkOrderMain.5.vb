@@ -27,9 +27,9 @@ Partial Public Class WorkOrderMain
         Dim groLevel1 As New Search.Group(Search.SearchOperator.AND)
         groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.Current_Status), _
                     "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32))
-        groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.AssignedRole), _
+        groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.SentToUserGUID), _
                         "=", m_UserPrivs.UserGUID, DbType.Guid))
-        groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.Trn), _
+        groLevel1.AddItemToSearch(New Search.Item(schWorkOrderView.Fn(WorkOrderListView.Fields.IsTroubleTicket), _
                         "=", isTrouble, DbType.Boolean))
         '14816 - Work Center restriction should be added to open trouble count
         groLevel1.AddGroupToSearch(m_UserPrivs.BuildWorkCenterSearch(schWorkOrderView.Fn(WorkOrderListView.Fields.WorkCenterGUID)))

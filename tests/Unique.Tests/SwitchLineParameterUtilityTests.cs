@@ -151,6 +151,33 @@ namespace Unique.Tests
         }
 
         [Fact]
+        public void EveryCaltetixConfigObjectHasItsObjectType()
+        {
+            // ServiceManager<T> names the object type by T's class name, so every class a
+            // ConfigObject can carry must be a ConfigObjectType member.
+            var item = typeof(ConfigObject).GetProperty("Item");
+            var kinds = item.GetCustomAttributes(typeof(System.Xml.Serialization.XmlElementAttribute), false);
+            Assert.NotEmpty(kinds);
+            foreach (System.Xml.Serialization.XmlElementAttribute kind in kinds)
+                Assert.True(Enum.IsDefined(typeof(ConfigObjectType), kind.Type.Name), kind.Type.Name);
+
+            Assert.Equal("Address", new ServiceManager<Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.Address>(null).ObjectTypeName);
+        }
+
+        [Fact]
+        public void CaltetixResponsesAreJudgedByResult()
+        {
+            var ok = new Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv85.addConfigResponse { result = ConfigResult.Success };
+            var refused = new Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv85.addConfigResponse { result = ConfigResult.InvalidOperation, errorInfo = "not supported" };
+            Assert.True(BaseServiceManager.IsSuccessful(ok));
+            Assert.False(BaseServiceManager.IsSuccessful(refused));
+            Assert.False(BaseServiceManager.IsCriticalFailure(refused));
+            Assert.True(BaseServiceManager.IsCriticalFailure(null));
+            Assert.Contains("not supported", BaseServiceManager.FailureDetail(refused));
+            Assert.Equal("Hall (S1)", CALTETIXToStringHelper.Value(new Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv85.Station { id = "S1", name = "Hall" }));
+        }
+
+        [Fact]
         public void RecoveryManagerRetriesTransientFailuresOnly()
         {
             int calls = 0;

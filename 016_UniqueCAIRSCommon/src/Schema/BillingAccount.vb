@@ -60,6 +60,7 @@ Namespace Schema
             ''' </summary>
             BillingAddressGUID
             CategoryGUID
+            VoiceMessage
         End Enum
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -202,6 +203,7 @@ Namespace Schema
             m_DbFields.Add(New AppColumn(TableName, Fields.Exclude_From_Financial_Summary.ToString, False, GetType(Boolean), 0, DbFieldDefault.False, , , , "Exclude from summary report or sending to Unique Financial"))
 
             m_DbFields.Add(New AppColumn(TableName, Fields.Created_Date.ToString, False, GetType(DateTime), 0, DbFieldDefault.notThisTypeWhenAddOrEdit, , , , "The date that this account was created."))
+            m_DbFields.Add(New AppColumn(TableName, Fields.VoiceMessage.ToString, False, GetType(Boolean), 0, DbFieldDefault.False, , , , "Whether the account is billed for call charges (voice messaging)."))
 
             Return m_DbFields
         End Function

@@ -41,6 +41,8 @@ Partial Public Class SetTypeBySwitchType
          ' Minus one is the default count for a new row, which keeps it apart from a real count of
          ' zero.
          .Add(New DBField(TableName, Fields.Expansion_Module_Count.ToString, False, GetType(Integer), , DbFieldDefault.DefaultNegativeOne))
+         .Add(New DBField(TableName, Fields.SwitchModelGUID.ToString, False, GetType(Guid), , , , , , "Switch model the set type applies to (018 configured set sync looks set types up by it)."))
+         .Add(New DBField(TableName, Fields.vb_set_type_name.ToString, False, GetType(String), 50, , , , , "Set type name the virtual button data sets of this row are named after (018 SetTypeBySwitchType)."))
 
 
          Return m_DbFields
@@ -96,6 +98,8 @@ Partial Public Class SetTypeBySwitchType
       Set_Version
       ExpansionModuleGUID
       Expansion_Module_Count
+      SwitchModelGUID
+      vb_set_type_name
    End Enum
    Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
       Get

@@ -284,6 +284,7 @@ Namespace Schema
             Connection_Type
             Multiple_Channel
             NetworkDevicePortTypeGUID
+            MultipleInConnGroup
         End Enum
 
         Private Function GetFields() As DBFieldCollection
@@ -295,6 +296,7 @@ Namespace Schema
                                        "Indicates whether or not the paths for this connection type have multiple channels."))
             m_DbFields.Add(New DBField(TableName, Fields.NetworkDevicePortTypeGUID.ToString, False, GetType(Guid), , DbFieldDefault.SystemAssigned, NetworkDevicePortType.GUIDRelationship(""), , , _
                                        "Indicates what type of network device port that a connection of this type can connect to."))
+            m_DbFields.Add(New DBField(TableName, Fields.MultipleInConnGroup.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultOff, , , , "Whether a connection group of this type holds multiple connections (018 Connectivity reads it)."))
             Return m_DbFields
         End Function
 

@@ -318,6 +318,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, True, GetType(Guid), p_schemaRelationship:=View.DirectoryNumberAssigned.SetButtonGUIDRelationship, p_fieldDescription:="Provides the Telephone Number for the selected Call Pick Up Group Member."))
             ' The options field is optional, up to 200 characters.
             m_DbFields.Add(New DBField(TableName, Fields.CPU_Options.ToString, False, GetType(String), 200, p_fieldDescription:="Provides options associted to the CPU"))
+            m_DbFields.Add(New DBField(TableName, Fields.Pattern.ToString, False, GetType(String), 50, p_fieldDescription:="Number pattern of the member (018 CallPickUpGroupMember sorts members by it)"))
             Return m_DbFields
 
         End Function
@@ -362,6 +363,7 @@ Namespace Schema
             CallPickUpGroupGUID
             SetButtonGUID
             CPU_Options
+            Pattern
         End Enum
 
 #End Region

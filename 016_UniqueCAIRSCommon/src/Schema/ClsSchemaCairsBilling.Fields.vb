@@ -44,6 +44,7 @@ Namespace Schema
             Check_Status
             Fiscal_Year
             Note
+            endDate
         End Enum
     End Class
 End Namespace

@@ -437,6 +437,7 @@ Namespace Schema
 
 
             m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Note.ToString, False, GetType(String), 0, DbFieldDefault.SYSTEM, Nothing, Nothing, DBField.SqlAggregateType.NONE, "Notes about the payment."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.endDate.ToString, False, GetType(DateTime), 0, , , , , "The date the funding stops applying."))
             Return m_DbFields
         End Function
 

@@ -51,6 +51,11 @@ Partial Public Class View
       m_DbFields.Add(New DBField(mc_tnMultipleRenamed, mutipleTest.Fn(ConnectionMultiple.Fields.Row_Number), Fields.In_Row.ToString, GetType(Int16)))
       m_DbFields.Add(New DBField(mc_tnMultipleRenamed, mutipleTest.Fn(ConnectionMultiple.Fields.Block_Number), Fields.In_Block.ToString, GetType(Int16)))
       m_DbFields.Add(New DBField(mc_tnMultipleRenamed, mutipleTest.Fn(ConnectionMultiple.Fields.Pin_Number), Fields.In_Pin.ToString, GetType(Int16)))
+      ' Columns the Connectivity DAO (018) names: the path's cable order and its connection group come from
+      ' CrossPath and ConnectionPath; the terminal has no single source in this view, so it is NULL.
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.CableNumberOrder), Fields.CableNumberOrder.ToString, GetType(Int32)))
+      m_DbFields.Add(New DBField(connectionPathTest.TableName, connectionPathTest.Fn(ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGroup.ToString, GetType(System.Guid), ConnectionGroup.GUIDRelationship))
+      m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.TerminalGUID.ToString, GetType(Guid)))
 
       Return m_DbFields
 
@@ -134,6 +139,9 @@ Partial Public Class View
         Connecting_Service
         Status_Name
         Multiple_Status_Name
+        TerminalGUID
+        CableNumberOrder
+        ConnectionGroup
     End Enum
 
     Protected m_DbFields As Unique.Utilities.DBFieldCollection

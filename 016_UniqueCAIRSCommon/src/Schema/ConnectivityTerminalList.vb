@@ -23,6 +23,7 @@ Partial Public Class View
 
 			TerminalGUID
 
+			Terminal
 		End Enum
 
 #End Region
@@ -93,6 +94,8 @@ Partial Public Class View
 					Fields.BuildingGUID.ToString, GetType(Guid), Building.GUIDRelationship(False), , , True))
 			m_DbFields.Add(New DBField(objCrossTerminal.TableName, objCrossTerminal.Fn(CrossTerminal.Fields.TerminalGUID), _
 					Fields.TerminalGUID.ToString, GetType(Guid), Terminal.GUIDRelationship(), , , True))
+			' The terminal's name (018 Connectivity lets the column be empty in its data sets).
+			m_DbFields.Add(New DBField(objTerminal.TableName, objTerminal.Fn(Terminal.Fields.Terminal_Name), Fields.Terminal.ToString, GetType(String)))
 
 			Return m_DbFields
 

@@ -52,6 +52,10 @@ Public Class DataSync
         Time_Sync = 104
         EWSDSyncTypeLbound = Port_Sync
         EWSDSyncTypeUbound = Time_Sync
+        ' Report-only sync types of 018 SwitchSync (remote DN and hunt group pilot dumps); after the bounds, so the
+        ' scheduled types 100 to 104 stay as they are.
+        REMOTEDN = 105
+        HUNTGROUPPILOT = 106
 
     End Enum
 

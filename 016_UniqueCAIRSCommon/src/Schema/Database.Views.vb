@@ -139,6 +139,7 @@ Namespace Schema
                 Button_Number
                 Port_Name
                 SwitchGuid
+                LongLabel
             End Enum
             Public ReadOnly Property Fn(ByVal whichField As Fields) As String
                 Get
@@ -210,6 +211,8 @@ Namespace Schema
                                            oSetMainView.Fn(SetMain.Fields.SwitchGUID, False),
                                            Fields.SwitchGuid.ToString,
                                            GetType(Guid)))
+                ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.LongLabel.ToString, GetType(String)))
                 Return m_DbFields
             End Function
             ''' <summary>

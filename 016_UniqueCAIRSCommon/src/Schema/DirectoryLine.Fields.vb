@@ -50,5 +50,18 @@ Namespace Schema
             SetNumberCalculated
             SwitchNumber
         End Enum
+
+        ''' <summary>
+        ''' How a line appears on its sets, shown in the Appearance_Type column of the line lists (the
+        ''' names are displayed with underscores turned into spaces).
+        ''' </summary>
+        Public Enum AppearanceType
+            Single_Call
+            Multiple_Call_Appearance
+            Secondary_Appearance
+            None
+            Primary
+            Unknown
+        End Enum
     End Class
 End Namespace

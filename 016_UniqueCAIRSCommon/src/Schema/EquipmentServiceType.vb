@@ -58,6 +58,8 @@ Namespace Schema
                 .Add(New DBField(TableName, Fields.DefaultTypeOfServiceGUID.ToString, False, GetType(Guid), , , TypeOfService.GUIDRelationship, , , "Relates to the default type of service for this equipment/service type.  If no type of service is specified for the individual equipment/service record, then this value will be used."))
                 .Add(New DBField(TableName, Fields.DefaultReportCategoryGUID.ToString, False, GetType(Guid), , , EquipmentReportCategory.GUIDRelationship, , , "Reference to a report category, which allows for separation of totals and quantities in certain aggregate reports.  A value entered for a specific equipment or service item overrides the Report Category in the related Equipment or Service Type."))
 
+                .Add(New DBField(TableName, Fields.Value2.ToString, False, GetType(String), 50, , , , , "The second value of the type."))
+                .Add(New DBField(TableName, Fields.ReportingUCMName.ToString, False, GetType(String), 100, , , , , "The UCM name used in reports."))
             End With
 
             Return m_DbFields
@@ -105,6 +107,8 @@ Namespace Schema
 
             DefaultTypeOfServiceGUID
             DefaultReportCategoryGUID
+            Value2
+            ReportingUCMName
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

@@ -48,6 +48,7 @@ Namespace Schema
             ' The address is optional, up to 200 characters.
             m_DbFields.Add(New DBField(TableName, Fields.Intercom_Address.ToString, False, GetType(String), 200, p_fieldDescription:=""))
             m_DbFields.Add(New DBField(TableName, Fields.PortIntercomID.ToString, False, GetType(Byte), p_fieldDescription:="Intercom ID of the member port (018 switch sync appends it to the intercom string)"))
+            m_DbFields.Add(New DBField(TableName, Fields.UnitName.ToString, False, GetType(String), 50, p_fieldDescription:="Unit name the switch reports as the comment of the member (018 switch sync stores it)"))
             Return m_DbFields
 
         End Function
@@ -89,6 +90,7 @@ Namespace Schema
             SetButtonGUID
             Intercom_Address
             PortIntercomID
+            UnitName
         End Enum
 #End Region
 

@@ -15,6 +15,9 @@ Namespace Schema
             Reserved = Global.Unique.DTO.Table.NumberPlanListing.NumberType.Reserved
             ' The main number of a set (018 SwitchSync marks a reserved number so); not in the DTO enum: the next free value.
             MainNumber = 3
+            ' A listing whose number type is unknown (NULL) and a number owned by the call manager (018 NumberPlanListing); the next free values.
+            EmptyValue = 4
+            CUCM = 5
         End Enum
     End Class
 End Namespace

@@ -24,6 +24,8 @@ Partial Public Class PortDetail
         Channel
         Notes
         IsLocked
+        Reserved
+        Is_Spare
         AssociatedPrimaryDN
         Continuity
         DisplayPortNumber
@@ -82,6 +84,8 @@ Partial Public Class PortDetail
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Channel.ToString, False, GetType(System.String), 2, DbFieldDefault.DefaultField, , , , "Used track multiple channels of same Port."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Notes.ToString, False, GetType(System.String), 150, DbFieldDefault.DefaultField))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.IsLocked.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.DefaultField, , , , "If set, the switch sync keeps the port as it is."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Reserved.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.DefaultField, , , , "If set, the port is held back from assignment."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Is_Spare.ToString, False, GetType(System.Boolean), 0, DbFieldDefault.DefaultField, , , , "If set, the port is kept as a spare."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.AssociatedPrimaryDN.ToString, False, GetType(String), 40, , , , , "The primary directory number associated with the port."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Continuity.ToString, False, GetType(Boolean), , , , , , "Whether the port has continuity."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.DisplayPortNumber.ToString, False, GetType(String), 40, , , , , "The port number as displayed."))
@@ -212,6 +216,10 @@ Partial Public Class PortDetail
     Enum MultiModeServiceType
         [Analog] = 0
         [Digital] = 1
+        ' Multimode types of proxy ports (018 PortAvailableBySwitchAndSite); the next free values.
+        FiftyUM = 2
+        Copper = 3
+        Not_Applicable = 4
     End Enum
 
     ''' <summary>
@@ -231,6 +239,15 @@ Partial Public Class PortDetail
         Virtual = 9
         Series_1 = 10
         Multiline = 11
+        ' EWSD line card types the switch sync (018 EWSD report parser, SwitchSync.27) sets; the next free values.
+        Simplex = 12
+        SimplexTerminated = 13
+        MultiplexTerminated = 14
+        StandardWS = 15
+        ' Proxy port categories 018 PortAvailableBySwitchAndSite searches by; the next free values.
+        FiftyUmMultimodeChannel = 16
+        ProxyCopperPorts = 17
+        Proxy = 18
     End Enum
 
     ''' <summary>

@@ -43,6 +43,10 @@ Namespace Schema
         fldPort.IncludeTableNameWhenBuildingTextForDbView = False
 
         db.Add(fldPort)
+        db.Add(pdm(PortDetail.Fields.PortCID), Fields.PortCID.ToString())
+        db.Add(pdm(PortDetail.Fields.Is_Spare), Fields.Is_Spare.ToString())
+        ' Column the port summary (018 PortGroup) reads; no table behind this view holds it, so it is NULL.
+        db.Add(New DBField(String.Empty, "NULL", Fields.HouseNumber.ToString, GetType(String)))
         Return db
 
       End Function
@@ -87,6 +91,9 @@ Namespace Schema
         Bad
         Available
         SetMainGUID
+        HouseNumber
+        Is_Spare
+        PortCID
       End Enum
 
       Public ReadOnly Property Fn(ByVal whichField As Fields, Optional includeViewName As Boolean = False) As String

@@ -306,6 +306,8 @@ Namespace Schema
             Last_Increment_Update
             ResetIncrementValue
             UseFiscalYear
+            Prefix
+            Suffix
         End Enum
 
         Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As Utilities.DBField
@@ -352,6 +354,8 @@ Namespace Schema
             ' These two fields use DefaultValueIsBYPASS, unlike the GUID default on other tables.
             m_DbFields.Add(New DBField(TableName, Fields.ResetIncrementValue.ToString, True, GetType(Int32), 0, DbFieldDefault.DefaultValueIsBYPASS,,,, Nothing))
             m_DbFields.Add(New DBField(TableName, Fields.UseFiscalYear.ToString, True, GetType(Boolean), 0, DbFieldDefault.DefaultValueIsBYPASS,,,, Nothing))
+            m_DbFields.Add(New DBField(TableName, Fields.Prefix.ToString, False, GetType(System.String), 20,,,,, "Text written before the generated number."))
+            m_DbFields.Add(New DBField(TableName, Fields.Suffix.ToString, False, GetType(System.String), 20,,,,, "Text written after the generated number."))
 
             Return m_DbFields
         End Function

@@ -31,6 +31,7 @@ Namespace Schema
 			Button_Type
 			Virtual_Button_Number
 			Group_Number
+			button_column
 		End Enum
 
 #End Region
@@ -57,6 +58,7 @@ Namespace Schema
 
 			m_DbFields.Add(New DBField(TableName, Fields.Virtual_Button_Number.ToString, True, GetType(Int16), , , , , , "Provides the Virtual Button Number."))
 			m_DbFields.Add(New DBField(TableName, Fields.Group_Number.ToString, True, GetType(Byte), , , , , , ""))
+			m_DbFields.Add(New DBField(TableName, Fields.button_column.ToString, False, GetType(Byte), , , , , , "Column of the virtual button in its row (018 SetTypeBySwitchType sorts the buttons by it)."))
 
 			Return m_DbFields
 		End Function

@@ -65,6 +65,7 @@ Partial Public Class SetType
         m_DbFields.Add(New DBField(TableName, Fields.Total_Expansion_Groups.ToString, True, GetType(Byte), 0, DbFieldDefault.UserDefined, , , , ""))
         ' The custom dropdown below offers only rows where Hidden is False.
         m_DbFields.Add(New DBField(TableName, Fields.Hidden.ToString, True, GetType(Boolean), , Unique.Utilities.DbFieldDefault.UserDefined, , , , "Indicates whether or not the set type is hidden in Standard Set Type pick list.  This is a useful way to eliminate selections that the customer does not use."))
+        m_DbFields.Add(New DBField(TableName, Fields.NumberOfLines.ToString, False, GetType(Byte), 0, DbFieldDefault.UserDefined, , , , "Number of lines of the set type (018 switch sync skips the speed-dial check for a set type with none)."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -185,6 +186,7 @@ Partial Public Class SetType
         Total_Feature_Groups
         Total_Expansion_Groups
         Hidden
+        NumberOfLines
     End Enum
 
     ''' <summary>
@@ -244,6 +246,39 @@ Partial Public Class SetType
         DSC = 18
         OffHook = 19
         Slottable = 20
+        Feature = 21
+        ' Set categories 018 SetDevice maps to feature categories; the next free values.
+        Physician = 22
+        Pharmacist = 23
+        Intercom = 24
+        Other = 25
+        ' Set categories the client's set management (001 ConfiguredSet*, EWSD*, FrmConfSetDetailsNew.4) names; the next free values.
+        SingleLine = 26
+        Multiline = 27
+        MultilineHunt = 28
+        MultilineHuntGroup = 29
+        ISDN_PRI = 30
+        ISDN_FIR = 31
+        [Shared] = 32
+        Shared_Device = 33
+        MainlineCO = 34
+        MainlineDI = 35
+        MainlineFeature = 36
+        KeySet = 37
+        InSet = 38
+        Main_InSet = 39
+        V9100 = 40
+        DSS1 = 41
+        None = 42
+        Trunk_Analog = 43
+        Analog_Other = 44
+        AnalogSuper = 45
+        VIA = 46
+        HybridCts = 47
+        DirectoryConsole = 48
+        Carpet = 49
+        CalledAppearance = 50
+        BCS = 51
     End Enum
 
     ''' <summary>

@@ -24,6 +24,7 @@ Namespace Schema
             Records_Skipped
             ReportKey
             Message
+            Requested_By
         End Enum
 
         'CUSTOMIZABLE: Declare a variable to hold this schema's fields specification
@@ -66,6 +67,7 @@ Namespace Schema
             ' ReportKey is optional and capped at 150 characters.
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.ReportKey.ToString, False, GetType(String), 150, Nothing, Nothing, Nothing, Nothing, "The report key used when creating the reprice request, if the request was created from a global report."))
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.Message.ToString, False, GetType(String), Nothing, Nothing, Nothing, Nothing, Nothing, "A message providing additional information about the process, such as a failure message."))
+            m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.Requested_By.ToString, False, GetType(String), 100, , , , , "The user who requested the repricing."))
 
             Return m_DbFields
         End Function

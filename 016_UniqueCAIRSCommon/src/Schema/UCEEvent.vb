@@ -29,6 +29,8 @@ Partial Public Class UCEEvent
         Error_Corrected
         Error_Encountered
         UCEDown
+        Software
+        Usage
     End Enum
 
     Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties

@@ -20,6 +20,8 @@ Namespace Schema
                 Reusable
                 Channel
                 Notes
+                Reserved
+                CrossConnectGUID
             End Enum
         End Class
     End Class

@@ -428,6 +428,9 @@ Namespace Schema
                 m_DbFields.Add(New DBField(pd.TableName, pd.Fn(PortDetail.Fields.Start_Option), Fields.Start_Option.ToString, GetType(Byte), Nothing, DBField.SqlAggregateType.None, PortDetail.DropdownManagerForStartOptionType))
                 m_DbFields.Add(New DBField(pd.TableName, pd.Fn(PortDetail.Fields.Bad), Fields.Bad.ToString, GetType(Boolean)))
                 m_DbFields.Add(New DBField(npl.ViewName, npl.Fn(PortGroupBySiteAndSwitch.Fields.SiteGUID), Fields.SiteGUID.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(pd.TableName, pd.Fn(PortDetail.Fields.Reserved), Fields.Reserved.ToString, GetType(Boolean)))
+                ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CrossConnectGUID.ToString, GetType(Guid)))
                 ' This overload reuses the PortDetail definition of the field and gives it the
                 ' name it has in this view.
                 m_DbFields.Add(pd(PortDetail.Fields.Multi_Mode_Service_Type), Fields.Multi_Mode_Service_Type.ToString)

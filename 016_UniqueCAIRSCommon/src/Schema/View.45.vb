@@ -123,6 +123,9 @@ Namespace Schema
                 System_Charge_Billing_Policy
                 Default_Vendor_Import_Charge_Billing_Policy
                 Vendor_Import_Charge_Billing_Policy
+                BILLABLE_ITEM_NAME
+                BILLABLE_COST_TYPE_NAME
+                BILLABLE_ITEM_GUID
             End Enum
 
             ''' <summary>
@@ -331,6 +334,11 @@ Namespace Schema
                 dbFields.Add(objEquipmentServiceType(EquipmentServiceType.Fields.Default_System_Charge_Billing_Policy), AdditionalFields.Default_System_Charge_Billing_Policy.ToString(), DBField.SqlAggregateType.None, Nothing)
                 dbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Serial_Number), AdditionalFields.Serial_Number.ToString, DBField.SqlAggregateType.None, Nothing)
                 dbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Property_Identifier), AdditionalFields.Property_Identifier.ToString, DBField.SqlAggregateType.None, Nothing)
+                ' The billable item's name and its type's name, read from the main and type rows the query already joins.
+                dbFields.Add(objEquipmentServiceMain(EquipmentServiceMain.Fields.Equipment_or_Service_Name), AdditionalFields.BILLABLE_ITEM_NAME.ToString, DBField.SqlAggregateType.None, Nothing)
+                dbFields.Add(objEquipmentServiceType(EquipmentServiceType.Fields.Equipment_Or_Service_Type), AdditionalFields.BILLABLE_COST_TYPE_NAME.ToString, DBField.SqlAggregateType.None, Nothing)
+                ' The item row's GUID under the name the assignment screens use (as PartNameGUID repeats the main GUID above).
+                dbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.GUID), AdditionalFields.BILLABLE_ITEM_GUID.ToString, DBField.SqlAggregateType.None, Nothing)
                 Return dbFields
             End Function
 

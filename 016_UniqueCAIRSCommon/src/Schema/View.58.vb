@@ -472,6 +472,7 @@ Namespace Schema
                 Path_Usage
                 Import_Status
                 Import_Notes
+                ImportStatus_SortOrder
             End Enum
             Public ReadOnly Property Fn(whichField As ConnectivityImportRawDetail.Fields) As String
                 Get
@@ -605,6 +606,8 @@ Namespace Schema
                     ' This field is built by hand on the AltSiteTable alias, so its type is given
                     ' directly as String rather than taken from the Site field.
                     .Add(New DBField(AltSiteTable, _site.Fn(Site.Fields.Site), Fn(ConnectivityImportRawDetail.Fields.Assigned_Site), GetType(String)))
+                    ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+                    .Add(New DBField(String.Empty, "NULL", Fields.ImportStatus_SortOrder.ToString, GetType(Int32)))
                     .Add(_building.DBFieldItem(Building.Fields.Building_Name), _
                               Fn(ConnectivityImportRawDetail.Fields.Assigned_Building))
 

@@ -20,6 +20,7 @@ Namespace Schema
                 Reusable
                 Channel
                 Notes
+                Reserved
             End Enum
         End Class
     End Class

@@ -62,6 +62,8 @@ Namespace Schema
                 m_DbFields.Add(New Utilities.DBField(pdef.ViewName,
                                                      pdef.Fn(PortAvailableBySwitchAndSite.Fields.SiteGUID),
                                                      Fields.SiteGUID.ToString, GetType(System.Guid)))
+                ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+                m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", Fields.Reserved.ToString, GetType(Boolean)))
 
                 ' These entries take pdef's field definitions as they are and add them under this
                 ' view's field names. Unlike the ones above, they are not rebuilt against

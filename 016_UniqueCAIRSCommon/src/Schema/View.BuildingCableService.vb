@@ -30,6 +30,7 @@ Partial Public Class View
             BuildingGUID
             TerminalGUID
             ConnectionGUID
+            SiteName
         End Enum
 #End Region
 
@@ -77,6 +78,8 @@ Partial Public Class View
             m_DbFields.Add(New DBField(TerminalTbl.TableName, TerminalTbl.Fn(Terminal.Fields.BuildingGUID), Fields.BuildingGUID.ToString, GetType(Guid), , DBField.SqlAggregateType.GroupBy))
             m_DbFields.Add(New DBField(ConnectionPathTbl.TableName, ConnectionPathTbl.Fn(ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGUID.ToString, GetType(Guid), , DBField.SqlAggregateType.GroupBy))
             m_DbFields.Add(New DBField(ConnectionMultipleTbl.TableName, ConnectionMultipleTbl.Fn(ConnectionMultiple.Fields.TerminalGUID), Fields.TerminalGUID.ToString, GetType(Guid), , DBField.SqlAggregateType.GroupBy))
+            ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.SiteName.ToString, GetType(String)))
 
             Return m_DbFields
         End Function

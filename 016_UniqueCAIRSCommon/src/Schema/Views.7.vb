@@ -321,6 +321,8 @@ Partial Public Class View
             Indicator
             GroupNumber
             Category
+            Faulty
+            FaultDetails
         End Enum
 #End Region
 #Region "IDatabaseView implementation"
@@ -386,6 +388,9 @@ Partial Public Class View
             m_DbFields.Add(New DBField("FeatureKeyMapFeatIndex", FeatureKeyMapFeatIndex.Fields.Indicator.ToString, Fields.Indicator.ToString, GetType(Boolean)))
             m_DbFields.Add(New DBField("FeatureKeyMapFeatIndex", FeatureKeyMapFeatIndex.Fields.Group_Number.ToString, Fields.GroupNumber.ToString, GetType(Integer)))
             m_DbFields.Add(New DBField("SwitchFeatureCode", SwitchFeatureCode.Fields.Feature_Category.ToString, Fields.Category.ToString, GetType(Byte)))
+            ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.Faulty.ToString, GetType(Boolean)))
+            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.FaultDetails.ToString, GetType(String)))
 
             Return m_DbFields
         End Function

@@ -23,7 +23,7 @@ Public Class CS2100
                 ' One prepared command serves every row, and only its WHERE parameter changes.
                 ' Using disposes it after the loop, even when an update throws.
                 For Each dr As DataRow In markAsReservedTable.Rows
-                    configuredSet = dr(Schema.Utility.SwitchReportFields.CS2100.ConfiguredSet.ToString()).ToString()
+                    configuredSet = dr(Schema.Utility.SwitchReportFields.CS2100.ConfiguredSet.DN.ToString()).ToString()
 
                     updateListingsCmd.UpdateNumberType(configuredSet)
                 Next

@@ -375,7 +375,7 @@ Namespace SwitchReportParser
                     ' first match is used.
                     Dim portGroupSearch As New Search.Group(Search.SearchOperator.And)
                     portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.SwitchGUID.ToString, "=", m_switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
-                    portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.Display.ToString, "=", portGroupID, DbType.String, "", Search.SimpleSqlFunctionType.None))
+                    portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.Line_Class_Code.ToString, "=", portGroupID, DbType.String, "", Search.SimpleSqlFunctionType.None))
                     dtPortGroup = m_DoSelectWithoutDisplay("SwitchLineClassCode", portGroupSearch, True, "")
 
                     If dtPortGroup.Rows.Count > 0 Then
@@ -405,7 +405,7 @@ Namespace SwitchReportParser
                         dtCOR = m_DoSelectWithoutDisplay("SwitchClassOfRestriction", portGroupSearch, True, "")
                         If dtCOR.Rows.Count > 0 Then
                             drCOR = dtCOR.Rows(0)
-                            classOfRestriction = drCOR(COR_itcc.Fn(Common.Schema.SwitchClassOfRestriction.Fields.Fn, False))
+                            classOfRestriction = drCOR(COR_itcc.Fn(Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction, False))
                             dr(FullSwitchDump.FinalOutputFields.ClassOfRestriction.ToString) = classOfRestriction
 
                         End If

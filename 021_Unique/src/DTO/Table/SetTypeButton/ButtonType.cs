@@ -39,5 +39,7 @@ namespace Unique.DTO.Table.SetTypeButton
 		// Named by 018 SwitchSync (a button that carries a directory line; any other button).
 		Line						= 28,
 		Other						= 29,
+		// Named by 018 ComparisonBase (a button with no assignment); the next free value.
+		Empty						= 30,
 	}
 }

@@ -26,5 +26,9 @@ namespace Unique.DTO.Table.SwitchFeatureCode
 		SetBFTNUse					= 8,
 		SetHWOptions				= 9,
 		None						= 10,
+		// Named by 018 SetDevice (feature category of a set type category); the next free values.
+		Physician					= 11,
+		Pharmacist					= 12,
+		Other						= 13,
 	}
 }
