@@ -99,11 +99,11 @@ Public NotInheritable Class SwitchFeatureConvert
                                          ByVal conversionType As ConversionType) As String
 
 
-        Dim featureCategory As SwitchFeatureCode.FeatureCategory
+        Dim featureCategory As Unique.DTO.Table.SwitchFeatureCode.FeatureCategory
 
         'get all switch features for this category
         Dim hybridAnalogButon As Boolean = False
-        Dim switchType As Guid = m_confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.DeviceType, DataRowVersion.Current)
+        Dim switchType As Guid = m_confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current)
         Dim buttonType As View.ConfiguredSetButton.ConfiguredSetButtonType = CInt(m_confSet.GetButtonValue(View.ConfiguredSetButton.Fields.Button_Type _
                                                                                                      , btnNumber _
                                                                                                      , btnType _
@@ -113,20 +113,20 @@ Public NotInheritable Class SwitchFeatureConvert
         hybridAnalogButon = CBool(buttonType)
 
         If hybridAnalogButon Then
-            featureCategory = SwitchFeatureCode.FeatureCategory.HybridAnalog
+            featureCategory = Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.HybridAnalog
         Else
             'We need to convert ss from call button eqiv for called appearances in directories and console calls
             If m_confSet.SetTypeCategory = SetType.CategoryType.CalledAppearance OrElse m_confSet.SetTypeCategory = SetType.CategoryType.DirectoryConsole Then
 
                 ' Called appearances and directory consoles both take their features from the Call
                 ' category.
-                featureCategory = SwitchFeatureCode.FeatureCategory.Call
+                featureCategory = Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.Call
 
             Else
 
                 ' This cast relies on SetType.CategoryType and FeatureCategory sharing numeric
                 ' values for the remaining categories.
-                featureCategory = CType(m_confSet.SetTypeCategory, SwitchFeatureCode.FeatureCategory)
+                featureCategory = CType(m_confSet.SetTypeCategory, Unique.DTO.Table.SwitchFeatureCode.FeatureCategory)
 
             End If
         End If

@@ -272,7 +272,7 @@ Public Class BilledAssignmentCustomerCodeManagementControl
                         ms = New ModelState("CustomerCodeRelatedNumber.LIST.ByBilledAssignmentGUID")
                         ms.HashTable("GUID") = numberToActivate.Info.BilledAssignmentGuid
                     Else
-                        If numberToActivate.Info.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.PhoneNumber Then
+                        If numberToActivate.Info.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.CallNumber Then
                             ms = New ModelState("CustomerCodeRelatedNumber.LIST.ByNumber")
                             Dim dict As New Dictionary(Of String, CalledNumberDirectoryInfo)
                             dict.Add(numberToActivate.Info.DirectoryNumber, numberToActivate.Info)
@@ -288,12 +288,12 @@ Public Class BilledAssignmentCustomerCodeManagementControl
                         '' Add a search to filter out historical data
                         Dim sgMain As New Unique.Utilities.Search.Group
                         '' If not (var1) OR (var2)
-                        Dim sg2 = sgMain.AddGroupToSearch(New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OrElse))
+                        Dim sg2 = sgMain.AddGroupToSearch(New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[Or]))
 
                         '' var1 ... EndDate is Null
-                        sg2.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentAccounts_BillingEndDate.ToString(), True))
+                        sg2.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date.ToString(), True))
                         '' var2 ... EndDate is present and >= today date
-                        sg2.AddItemToSearch(New Unique.Utilities.Search.Item(CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentAccounts_BillingEndDate.ToString(), ">=", Date.Now.Date, DbType.Date, ""))
+                        sg2.AddItemToSearch(New Unique.Utilities.Search.Item(CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date.ToString(), ">=", Date.Now.Date, DbType.Date, ""))
 
                         ms.HashTable("SearchController_SearchGroup") = sgMain
                     End If
@@ -390,7 +390,7 @@ Public Class BilledAssignmentCustomerCodeManagementControl
             For Each dtoData As Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc.DTOBasic In lstCheck
                 ' Charge, Adjustment and SideAgreement are each checked only against their own
                 ' type plus NotSet rows.
-                If dtoData.ChargeType = chargeType Or dtoData.ChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.NotSet Then
+                If dtoData.ChargeType = chargeType Or dtoData.ChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges Then
                     lstRet.Add(dtoData)
                 End If
             Next
@@ -779,7 +779,7 @@ Public Class BilledAssignmentCustomerCodeManagementControl
     Private Sub m_treeData_BeforeCellDataUpdated(sender As Object, e As Infragistics.Win.UltraWinDataSource.CellDataUpdatingEventArgs) Handles m_treeData.BeforeCellDataUpdated
         '' The grid was allowing the entire end date to be updated.  We just want to the end date.
         '' I apparently can modify the backend value of a dropdown row with needed changes.
-        If e.Column.Key = CustomerCodeBilledAssignmentAssoc.Fields.BilledAssignmentAccounts_BillingEndDate.ToString Then
+        If e.Column.Key = CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date.ToString Then
             UltraGridHelper.AppendEndOfDayTimeBeforeUpdate(sender, e)
         End If
     End Sub

@@ -1221,7 +1221,7 @@ Public Class CAIRSMenu
 
         Dim setManageRoot As MenuItem = AddSubMenu(rootMenu, New SetManagement, GetType(FrmSubMenu), True, My.Resources.Images.Set_Device_24)
 
-        m_SetDeviceMenuItem = AddSubMenu(setManageRoot, New ConfiguredSets, GetType(FrmSetManagementList), False, My.Resources.Images.Set_Device_24)
+        m_SetDeviceMenuItem = AddSubMenu(setManageRoot, New Unique.CAIRS.Menus.ConfiguredSets, GetType(FrmSetManagementList), False, My.Resources.Images.Set_Device_24)
         m_SetDeviceMenuItem.RelatedActions = AddressOf FrmSetManagementList.RelatedActions
 
         Dim mnu As MenuItem

@@ -67,8 +67,8 @@ Partial Public Class ConfiguredSet
         oDT.Columns.Add(oDCDirectoryNumber)
 
         'DisplayName(Name1)
-        Dim oDCDisplayName As New DataColumn(DirectoryLineProperties.Fields.Name1.ToString, GetType(String))
-        TransferPropertiesToColumn($"{DirectoryLineProperties.TblName}", $"{DirectoryLineProperties.Fields.Name1.ToString}", oDCDisplayName, False, False)
+        Dim oDCDisplayName As New DataColumn(DirectoryLineProperties.Fields.DisplayName.ToString, GetType(String))
+        TransferPropertiesToColumn($"{DirectoryLineProperties.TblName}", $"{DirectoryLineProperties.Fields.DisplayName.ToString}", oDCDisplayName, False, False)
         oDT.Columns.Add(oDCDisplayName)
 
         'ButtonNumber
@@ -90,24 +90,24 @@ Partial Public Class ConfiguredSet
 #Region "IntercomGroupmember"
 
         'Number(NameID)
-        Dim oDCIntercomGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.NameID.ToString, GetType(Guid))
-        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.NameID.ToString}", oDCIntercomGroupmemberNumber, False, False)
+        Dim oDCIntercomGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID.ToString, GetType(Guid))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.IntercomGroupGUID.ToString}", oDCIntercomGroupmemberNumber, False, False)
         With oDCIntercomGroupmemberNumber
             .Caption = $"{.Caption} *"
         End With
         oDT.Columns.Add(oDCIntercomGroupmemberNumber)
 
         'Name1
-        Dim oDCIntercomGroupmemberName1 As New DataColumn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.Name1.ToString, GetType(String))
-        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.Name1.ToString}", oDCIntercomGroupmemberName1, False, False)
+        Dim oDCIntercomGroupmemberName1 As New DataColumn(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.UnitName.ToString, GetType(String))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.UnitName.ToString}", oDCIntercomGroupmemberName1, False, False)
         oDT.Columns.Add(oDCIntercomGroupmemberName1)
 
 #End Region
 #Region "CallPickUpGroupmember"
 
         'Number(NameID)
-        Dim oDCCallPickupGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString, GetType(Guid))
-        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
+        Dim oDCCallPickupGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString, GetType(Guid))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
         With oDCCallPickupGroupmemberNumber
             .Caption = $"{.Caption} *"
         End With
@@ -351,8 +351,8 @@ Partial Public Class ConfiguredSet
 
 #Region "CPU"
 
-        Dim oDCCallPickupGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString, GetType(Guid))
-        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.NameID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
+        Dim oDCCallPickupGroupmemberNumber As New DataColumn(Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString, GetType(Guid))
+        TransferPropertiesToColumn($"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.TblName}", $"{Unique.CAIRS.Common.Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString}", oDCCallPickupGroupmemberNumber, False, False)
         oDT.Columns.Add(oDCCallPickupGroupmemberNumber)
 
 #End Region

@@ -343,7 +343,7 @@ Partial Public Class ConfiguredSet
                                                 ByVal e As DataColumnChangeEventArgs)
         Select Case e.Column.ColumnName
             ' Key columns raise no change event.
-            Case Schema.DirectoryLineProperties.Fields.PrimaryKey.ToString,
+            Case Schema.DirectoryLineProperties.Fields.GUID.ToString,
                  Schema.DirectoryLineProperties.Fields.DirectoryLine_FK.ToString,
                  Schema.DirectoryLineProperties.Fields.SetMain_FK.ToString
                 'Key columns raise no change event.
@@ -367,9 +367,9 @@ Partial Public Class ConfiguredSet
     Public Function GetAreaCode(ByVal numberDs As DataSet, ByVal numberGuid As Guid) As String
         ' The Guid text has no quotes, so it can go straight into the filter literal. This table
         ' must exist in the dataset. An unknown number returns an empty string.
-        Dim drs As DataRow() = numberDs.Tables("DirectoryNumberBySwitchAndSite").Select(Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryNumberMain_PK.ToString & "='" & numberGuid.ToString & "'")
+        Dim drs As DataRow() = numberDs.Tables("DirectoryNumberBySwitchAndSite").Select(Schema.View.DirectoryNumberBySwitchAndSite.Fields.GUID.ToString & "='" & numberGuid.ToString & "'")
         If drs.Length > 0 Then
-            Dim numberPlanFk As Guid = CType(drs(0)(Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanMain_FK.ToString), Guid)
+            Dim numberPlanFk As Guid = CType(drs(0)(Schema.View.DirectoryNumberBySwitchAndSite.Fields.NumberPlanGUID.ToString), Guid)
 
             Dim sNumberPlanBySwitchAndSiteTable As String
             ' NumberPlanMain wins when both plan tables are present. With neither present, the
@@ -434,7 +434,7 @@ Partial Public Class ConfiguredSet
         stringList.Add(Schema.DirectoryLine.Fields.DeviceName.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.SetPort.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.SetPort_Ip.ToString)
-        stringList.Add(Schema.DirectoryLine.Fields.Extension.ToString)
+        stringList.Add(Schema.DirectoryLineProperties.Fields.Extension.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.Extension_Suffix.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.TelephoneNumber_Prefix.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.BriStation.ToString)
@@ -488,13 +488,13 @@ Partial Public Class ConfiguredSet
         stringList.Add(Schema.SetMain.Fields.ProvisioningURL.ToString)
 
 
-        stringList.Add(Schema.BillingAccount.Fields.Account.ToString)
+        stringList.Add(Schema.BillingAccount.Fields.Account_Number.ToString)
 
         stringList.Add(Schema.SetMain.Fields.IPPhoneFeature_Services.ToString)
         stringList.Add(Schema.SetMain.Fields.URL.ToString)
         stringList.Add(Schema.DirectoryLine.Fields.CallCenterReasonCode.ToString)
 
-        stringList.Add(Schema.DirectoryLineProperties.Fields.Status.ToString)
+        stringList.Add(Schema.DirectoryLine.Fields.Active_Or_Suspended.ToString)
         stringList.Add(Schema.DirectoryLineProperties.Fields.CallPickupGroupMember_ActivatedLibrary.ToString)
 
 
@@ -511,6 +511,16 @@ Partial Public Class ConfiguredSet
 
     Public Overridable Function GetSetButton(ByVal ba As ButtonAppearance) As DataRow
         Return GetSetButton(ba.ButtonNumber, ba.ButtonType, ba.ButtonChannel)
+    End Function
+
+    ''' <summary>
+    ''' The button row on channel 0, looked up without creating one (CheckButtonExists.DoNotCreate):
+    ''' Nothing when the set has no such button.
+    ''' </summary>
+    Public Overridable Function GetSetButton(ByVal btnNumber As Integer,
+                                             ByVal btnType As SetTypeButton.ButtonType,
+                                             ByVal check As CheckButtonExists) As DataRow
+        Return GetSetButton(btnNumber, btnType, 0)
     End Function
 
     Public Overridable Function GetSetButton(ByVal btnNumber As Integer,

@@ -97,7 +97,7 @@ Partial Public Class ConfiguredSet
     ''' </summary>
     Public Overridable Function MustDeleteEntireSet(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType) As Boolean
         'when the button deleted is the primary key the entire set needs to be deleted:  when the set type is PRI and you delete the  TMN, delete the entire set.
-        If btnType = SetTypeButton.ButtonType.DirectoryLine AndAlso btnNumber = SetDevice.PrimaryKey Then
+        If btnType = SetTypeButton.ButtonType.Line AndAlso btnNumber = SetDevice.PrimaryKey Then
             Return True
         End If
 
@@ -231,13 +231,13 @@ Partial Public Class ConfiguredSet
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString() Then
             rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.TMNCOR.ToString 'This is the column that must be updated to match the value of the primary key of the child
-            CSCParentDisplayField = Schema.SwitchClassOfRestriction.Fields.COR.ToString
+            CSCParentDisplayField = Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.TMNCOS.ToString Then
             rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())).Select(Schema.SwitchClassOfService.Fields.COS.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = "ValueKEY"
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.TMNCOR.ToString Then
-            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString())).Select(Schema.SwitchClassOfRestriction.Fields.COR.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
+            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString())).Select(Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = "ValueKEY"
         Else
@@ -380,7 +380,7 @@ Partial Public Class ConfiguredSet
         'Try to handle the Set conversions Here..
         If SetRecord.Tables("SwitchHuntGroup").Rows.Count = 0 Then
             RemoveRecordTableHandlers()
-            ConvertFromStandardDevice(Schema.SetManagementDerived.ConfigurationType.XMOHuntGroup)
+            ConvertFromStandardDevice(Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary)
             AddRecordTableHandlers()
         End If
 
@@ -414,7 +414,7 @@ Partial Public Class ConfiguredSet
             If swg.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString) Is DBNull.Value Then
                 'This introduces line_id in the table 
                 If SetRecord.Tables("DirectoryLine").Rows.Count > 0 Then
-                    swg.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString) = Buttons.FieldValue(Me.SetDevice.PrimaryKey, SetTypeButton.ButtonType.DirectoryLine, 0, Schema.DirectoryLine.Fields.GUID)
+                    swg.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString) = Buttons.FieldValue(Me.SetDevice.PrimaryKey, SetTypeButton.ButtonType.Line, 0, Schema.DirectoryLine.Fields.GUID)
                 End If
             End If
         End If

@@ -197,12 +197,12 @@ Partial Public Class ConfiguredSet
                 featureName = feature("AddCommand")
             End If
 
-            Dim fieldsToAdd As New SetDevice.SwitchFeaturesDetailed(feature)
+            Dim fieldsToAdd As New Unique.CAIRS.Common.Helpers.SetDevice.SwitchFeaturesDetailed(feature)
 
             ' Second thing to do is get all fo the current values in the table for each button and keep a record
             ' Build a values list
-            Dim values As New SetDevice.SetButtonFeaturesDetailed(ConfSet.SetRecord)
-            Dim rowValues As New List(Of SetDevice.SetButtonFeaturesDetailed.FieldValueClass)
+            Dim values As New Unique.CAIRS.Common.Helpers.SetDevice.SetButtonFeaturesDetailed(ConfSet.SetRecord)
+            Dim rowValues As New List(Of Unique.CAIRS.Common.Helpers.SetDevice.SetButtonFeaturesDetailed.FieldValueClass)
 
             Dim buttonRow As DataRow
             For Each buttonRow In values.Table.Rows
@@ -710,7 +710,7 @@ Partial Public Class ConfiguredSet
         Public Function GetNumber(btnNumber As Integer, btnType As Unique.DTO.Table.SetTypeButton.ButtonType, btnChannel As Integer) As String
 
             ' If there is no number dropdown (i.e. no swtich) then leave
-            If m_confSet.SetRecord.Tables("DropDown_" & DirectoryLine.Fields.Guid_NumberType.ToString()) Is Nothing Then
+            If m_confSet.SetRecord.Tables("DropDown_" & DirectoryLine.Fields.NumberPlanListingGUID.ToString()) Is Nothing Then
                 Return ""
             End If
             If m_confSet.SetRecord.Tables("DirectoryLine") Is Nothing Then
@@ -723,11 +723,11 @@ Partial Public Class ConfiguredSet
             buttonRow = GetNumberRow(btnNumber, btnType, btnChannel)
             ' When there is no number row or its type is DBNull, numberTypeGuid stays Guid.Empty
             ' and that value is looked up.
-            If buttonRow IsNot Nothing AndAlso buttonRow.Item(DirectoryLine.Fields.Guid_NumberType.ToString) IsNot DBNull.Value Then
-                numberTypeGuid = CType(buttonRow.Item(DirectoryLine.Fields.Guid_NumberType.ToString), Guid)
+            If buttonRow IsNot Nothing AndAlso buttonRow.Item(DirectoryLine.Fields.NumberPlanListingGUID.ToString) IsNot DBNull.Value Then
+                numberTypeGuid = CType(buttonRow.Item(DirectoryLine.Fields.NumberPlanListingGUID.ToString), Guid)
             End If
 
-            Dim lut As DataTable = m_confSet.SetRecord.Tables("DropDown_" & DirectoryLine.Fields.Guid_NumberType.ToString())
+            Dim lut As DataTable = m_confSet.SetRecord.Tables("DropDown_" & DirectoryLine.Fields.NumberPlanListingGUID.ToString())
             ' Guid.ToString gives only hex digits and dashes, so the quoted filter needs no
             ' escaping.
             Dim lutRows As DataRow() = lut.Select("ValueKEY='" & numberTypeGuid.ToString() & "'")

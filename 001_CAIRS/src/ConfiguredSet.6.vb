@@ -50,7 +50,7 @@ Partial Public Class ConfiguredSet
             ' remove any relations and constraints
             m_confSet.SetRecord.Relations.Clear()
             ' Speed-dial relations are removed only when the speed-dial table has been loaded.
-            If ConfSet.SetRecord.Tables.Contains(SpeedDialGroup.TblName) Then
+            If ConfSet.SetRecord.Tables.Contains(Schema.SpeedDialGroup.TblName) Then
                 ConfSet.SpeedDial.RemoveRelationships()
             End If
             m_confSet.SetRecord.Tables(Schema.DirectoryLine.TblName).Constraints.Clear()
@@ -434,7 +434,7 @@ Partial Public Class ConfiguredSet
 
             fieldList = New List(Of String)
             fieldList.Add(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID.ToString())
-            fieldList.Add(Schema.CallPickUpGroupMember.Fields.Dir.ToString())
+            fieldList.Add(Schema.DirectoryLine.Fields.DirectoryNumber.ToString())
             fieldList.Add(CustomFields.Features.ToString())
 
             Return fieldList
@@ -643,12 +643,12 @@ Partial Public Class ConfiguredSet
                         Continue For
                     End If
                     ' is this a virtual button, or some type of appearance entry.
-                    If CByte(dr.Item(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.CAIRS.Common.Switch.ButtonAppearance.AppearanceType.VirtualButton Then
-                        Dim currentButtonPK As Integer = CInt(dr.Item(SetTypeVirtualButton.Fields.PrimaryKey.ToString))
+                    If CByte(dr.Item(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.VirtualButton Then
+                        Dim currentButtonPK As Integer = CInt(dr.Item(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))
                         ' The search starts at 1, so keys above 1 never win: keys 5 and 3 give 1,
                         ' and keys 0 and 4 give 0.
                         If currentButtonPK < smallestNumber Then
-                            smallestNumber = CInt(dr.Item(SetTypeVirtualButton.Fields.PrimaryKey.ToString))
+                            smallestNumber = CInt(dr.Item(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))
                         End If
                     End If
                 Next
@@ -708,7 +708,7 @@ Partial Public Class ConfiguredSet
                 ' Added only when absent, whereas the call pickup relation is dropped and re-added
                 ' on every call.
                 If Not m_confSet.SetRecord.Relations.Contains(BtnToIntercomGroup) Then
-                    m_confSet.SetRecord.Relations.Add(BtnToIntercomGroup, m_confSet.SetRecord.Tables(SetButton.TblName).Columns(SetButton.Fields.Guid.ToString), m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName).Columns(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.SetButtonID.ToString))
+                    m_confSet.SetRecord.Relations.Add(BtnToIntercomGroup, m_confSet.SetRecord.Tables(SetButton.TblName).Columns(SetButton.Fields.Guid.ToString), m_confSet.SetRecord.Tables(Unique.CAIRS.Common.Schema.IntercomGroupMember.TblName).Columns(Unique.CAIRS.Common.Schema.IntercomGroupMember.Fields.SetButtonGUID.ToString))
                 End If
             End If
         End Sub

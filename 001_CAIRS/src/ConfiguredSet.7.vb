@@ -477,6 +477,16 @@ Partial Public Class ConfiguredSet
     Friend Enum CustomFields As Integer
         Features = 0
         ConfSetButtonType = 1
+        ' Named by ConfiguredSet.Numbers.GetNewNumberRow (the appearance of a new number row); the next free value.
+        Numbers = 2
+    End Enum
+
+    ''' <summary>
+    ''' What GetSetButton does when the button has no row: DoNotCreate (the only choice the callers
+    ''' name) returns Nothing and adds nothing.
+    ''' </summary>
+    Public Enum CheckButtonExists As Integer
+        DoNotCreate = 0
     End Enum
 
 #End Region

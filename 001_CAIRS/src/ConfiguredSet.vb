@@ -208,7 +208,7 @@ Partial Public Class ConfiguredSet
                 If row.RowState = DataRowState.Deleted Then Continue For
                 ' CByte throws OverflowException for a group value outside 0 to 255 and
                 ' InvalidCastException for DBNull.
-                If CByte(row(SetButton.Fields.SetButtonGroup.ToString)) = 0 Then
+                If CByte(row(Schema.SetButton.Fields.SetButtonGroup.ToString)) = 0 Then
                     Dim retvalAsInt As Integer = CInt(row(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number.ToString))
                     If retvalAsInt < retval Then
                         retval = CInt(row(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number.ToString))

@@ -14,7 +14,7 @@ Public Class ConfiguredSetAvaya
     ''' </summary>
     Public Overrides Function GetNumberButtonPropertiesPaneViewableFields() As List(Of String)
         Dim flds As List(Of String) = MyBase.GetNumberButtonPropertiesPaneViewableFields
-        flds.Add(DirectoryLineSchema.Fn(DirectoryLine.Fields.Directory_Number))
+        flds.Add(DirectoryLineSchema.Fn(DirectoryLine.Fields.DirectoryNumber))
         Return flds
     End Function
 

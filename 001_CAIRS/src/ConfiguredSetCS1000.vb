@@ -19,7 +19,7 @@ Public Class ConfiguredSetCS1000
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Standard_Set_Identification))
                 flds.Add(AutomaticCallDistributionMemberSchema.Fn(AutomaticCallDistributionMember.Fields.AcdLoginID))
         End Select
-        flds.Add(DirectoryLineSchema.Fn(DirectoryLine.Fields.Directory_Number))
+        flds.Add(DirectoryLineSchema.Fn(DirectoryLine.Fields.DirectoryNumber))
         Return flds
     End Function
 

@@ -23,7 +23,7 @@ Public Class ConfiguredSetCS2100
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Prefix_2))
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Prefix_3))
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Night_Service_Extension))
-                flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Subgroup))
+                flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Customer_SubGroup))
 
             Case Unique.CAIRS.Common.Schema.SetType.CategoryType.DSS1
                 flds.Add(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Access_Code))

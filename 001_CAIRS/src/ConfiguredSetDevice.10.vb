@@ -278,17 +278,17 @@ Partial Public Class ConfiguredSetDevice
             If buttonNumber = PrimaryKey AndAlso btnType = 0 Then Continue For
             ' Derived types can veto individual buttons here.
             If LoadInstallScriptsForExistingSetFinalCheck(buttonNumber) = False Then Continue For
-            If btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.REGULAR_BUTTON Then
+            If btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.Number Then
                 LoadInstallButtonNumberScript(buttonNumber, btnType, False)
-                If Me.Item(FEATURES) AndAlso convertFeatures Then
+                If Not String.IsNullOrEmpty(Convert.ToString(r.Item(FEATURES))) AndAlso convertFeatures Then
                     Me.ConvertFeatures(buttonNumber, btnType)
                 End If
-            ElseIf btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.CALL_PICK_UP_GROUP_APP Then
+            ElseIf btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.CPU Then
                 LoadInstallCpuButtonScript(buttonNumber, btnType)
-            ElseIf btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.INTERCOM_GROUP_APP Then
+            ElseIf btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom Then
                 LoadInstallIntercomButtonScript(buttonNumber, btnType)
                 'Feature button:
-            ElseIf btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.FEATURE_BUTTON Then
+            ElseIf btnTypeConfiguredSet = View.ConfiguredSetButton.ConfiguredSetButtonType.Feature Then
                 LoadInstallFeatureButtonScript(buttonNumber, btnType)
             End If
         Next
@@ -303,7 +303,7 @@ Partial Public Class ConfiguredSetDevice
             _scripts.AcceptChanges()
             Dim srx As New Serialize
             Dim ba As Byte() = srx.SerializeBinary(_scripts)
-            SetDeviceValue(View.ConfiguredSetDevice.Fields.SET_SCRIPTS, ba, False)
+            SetDeviceValue(View.ConfiguredSetDevice.Fields.PendingScripts, ba, False)
         End If
     End Sub
 

@@ -281,7 +281,7 @@ Partial Public Class ConfiguredSetDevice
     ''' The default channel here is 1, while the other button lookups default to 0.
     ''' </summary>
     Public Function GetButtonConfiguredType(btnNumber As Integer, btnType As SetTypeButton.ButtonType, Optional btnChannel As Integer = 1) As View.ConfiguredSetButton
-        Return GetButtonValue(View.ConfiguredSetButton.Fields.TypeGUID, btnNumber, btnType, btnChannel)
+        Return GetButtonValue(View.ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, btnChannel)
     End Function
     Public Function GetButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType, Optional btnChannel As Integer = 0) As DataRow
         If Not HasButtonsLoaded() Then Return Nothing
@@ -444,7 +444,7 @@ Partial Public Class ConfiguredSetDevice
                 ' The stored setting string is converted to the publish option enum.
                 Dim defaultPublishOption As _
                     DirectoryLine.Publish_Options = Unique.Framework.SystemSetting.LoadStandard.GetString("Default_Publish_Option")
-                SetButtonValue(View.ConfiguredSetButton.Fields.PublishOptions, defaultPublishOption, Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
+                SetButtonValue(View.ConfiguredSetButton.Fields.Publishing, defaultPublishOption, Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
 
 
             Else

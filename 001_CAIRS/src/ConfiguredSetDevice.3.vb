@@ -131,8 +131,8 @@ Partial Public Class ConfiguredSetDevice
                 If vbtn.RowState = DataRowState.Deleted Then Continue For
                 If CByte(vbtn(SetTypeVirtualButton.Fields.Button_Type.ToString)) <> 0 Then
                     Continue For
-                ElseIf CInt(vbtn(SetTypeVirtualButton.Fields.ButtonPosition.ToString)) < lowestNumber Then
-                    lowestNumber = vbtn(SetTypeVirtualButton.Fields.ButtonPosition.ToString)
+                ElseIf CInt(vbtn(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString)) < lowestNumber Then
+                    lowestNumber = vbtn(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString)
                 End If
             Next
         Else
@@ -233,7 +233,7 @@ Partial Public Class ConfiguredSetDevice
             newRow = Buttons.NewRow
             newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.ConfSetButtonType)) = ConfiguredSetButton.ConfiguredSetButtonType.Number
             AddDefaultButtonFields(btnNumber, btnType, newRow)
-            newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.FeaturesGuid)) = Guid.NewGuid
+            newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID)) = Guid.NewGuid
             AddDirectoryLinePropertiesGuid(newRow)
             ' This runs before Rows.Add, so the copied values raise no scripts and no sync.
             ' The test is against the lowest button number, but the values come from the
@@ -309,7 +309,7 @@ Partial Public Class ConfiguredSetDevice
                 Dim selectFrm As New FrmGenSelectFeature( _
                     Me.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.GUID, DataRowVersion.Current), _
                     UseWopr, _
-                    SwitchFeatureCode.FeatureCategory.TDC, _
+                    Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.TDC, _
                     SwitchType, _
                     existingFeatureCodeGuids,
                     Nothing, Nothing, True, Nothing, btnNumber, btnType)
@@ -365,7 +365,7 @@ Partial Public Class ConfiguredSetDevice
     ''' <remarks></remarks>
     Protected Overridable Function DeleteNumberButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType, btnChannel As Integer, Optional ByVal deletingEntireSet As Boolean = False) As Boolean
 
-        If Not NumberAppearanceManager.IsLastAppearance(btnNumber, btnType, GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.FeaturesGuid, btnNumber, btnType, btnChannel, DataRowVersion.Current), deletingEntireSet) Then
+        If Not NumberAppearanceManager.IsLastAppearance(btnNumber, btnType, GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.DirectoryLineGUID, btnNumber, btnType, btnChannel, DataRowVersion.Current), deletingEntireSet) Then
             Return False
         Else
             Dim btnRow = GetButton(btnNumber, btnType, btnChannel)

@@ -55,7 +55,7 @@ Partial Public Class ConfiguredSetDevice
             ' out here as well.
             Dim existingButtons = From btn As DataRow In Buttons.Select() Select New With {.ButtonNumber = CInt(btn("ButtonNumber")), .ButtonChannel = CInt(btn("ButtonChannel"))}
             Dim virtualButtonSchema As New SetTypeVirtualButton()
-            Dim virtualButtons = From vBtn As DataRow In SetType.Tables(virtualButtonSchema.TableName).Select() Select New With {.ButtonNumber = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.Virtual_Button_Number))), .ButtonChannel = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.ButtonChannel)))}
+            Dim virtualButtons = From vBtn As DataRow In SetType.Tables(virtualButtonSchema.TableName).Select() Select New With {.ButtonNumber = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.Virtual_Button_Number))), .ButtonChannel = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.Group_Number)))}
             ' Max throws when the set type has no virtual buttons.
             Dim lastVirtualButton As Integer = virtualButtons.Max(Function(v) v.ButtonNumber)
 
@@ -132,7 +132,7 @@ Partial Public Class ConfiguredSetDevice
                     ' DeletedRowInaccessibleException, so those rows are skipped.
                     If row.RowState = DataRowState.Deleted Then Continue For
                     Dim buttonNumber As Integer = CInt(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Number, False)))
-                    Dim btnType As ButtonType = CType(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.ButtonTypeGuid, False)), ButtonType)
+                    Dim btnType As ButtonType = CType(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Type, False)), ButtonType)
                     Dim buttonChannel As Integer = CInt(row(_confSetButton.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Channel, False)))
                     row.Item(FEATURES) = GetFeatureDisplayString(buttonNumber, btnType, buttonChannel)
                 Next
@@ -572,14 +572,14 @@ Partial Public Class ConfiguredSetDevice
                 End If
             End If
             Try
-                Buttons.Columns(FEATURES).ReadOnly = False
-                DeviceTbl.Columns(FEATURES).ReadOnly = False
+                Buttons.Columns(ConfiguredSetDevice.FEATURES).ReadOnly = False
+                DeviceTbl.Columns(ConfiguredSetDevice.FEATURES).ReadOnly = False
                 Dim featureDisplayString As String = GetFeatureDisplayString(btnNumber, btnType, btnChannel)
-                GetButton(btnNumber, btnType, btnChannel).Item(FEATURES) = featureDisplayString
+                GetButton(btnNumber, btnType, btnChannel).Item(ConfiguredSetDevice.FEATURES) = featureDisplayString
                 bs.ButtonDisplay = featureDisplayString
             Finally
-                Buttons.Columns(FEATURES).ReadOnly = True
-                DeviceTbl.Columns(FEATURES).ReadOnly = True
+                Buttons.Columns(ConfiguredSetDevice.FEATURES).ReadOnly = True
+                DeviceTbl.Columns(ConfiguredSetDevice.FEATURES).ReadOnly = True
             End Try
 
 

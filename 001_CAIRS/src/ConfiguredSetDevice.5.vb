@@ -25,11 +25,11 @@ Partial Public Class ConfiguredSetDevice
         Dim deletedFeatureCodes As List(Of Guid) = GetDeletedFeatureCodeGuidsForButton(btnNumber, btnType, 0)
         Dim featCategory As Unique.DTO.Table.SwitchFeatureCode.FeatureCategory
         If btnFeature Then
-            featCategory = Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.Feature
+            featCategory = Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.User_Feature
         Else
             featCategory = SetTypeForPort
         End If
-        Dim form As New FrmGenSelectFeature(GetDeviceValue(Of Guid)(SetDev.Fields.SwitchTypeDeviceTypeGuid, DataRowVersion.Current), UseWopr, featCategory, SwitchType, existingFeatureCodes, newFeatures, deletedFeatureCodes, btnFeature, Me, btnNumber, btnType, filter)
+        Dim form As New FrmGenSelectFeature(GetDeviceValue(Of Guid)(SetDev.Fields.SetTypeGUID, DataRowVersion.Current), UseWopr, featCategory, SwitchType, existingFeatureCodes, newFeatures, deletedFeatureCodes, btnFeature, Me, btnNumber, btnType, filter)
         Main.PositionToMainForm(form, True)
         Dim result As DialogResult
         If showForm Then
@@ -211,7 +211,7 @@ Partial Public Class ConfiguredSetDevice
         End If
 
         If featureBtn Then
-            featCategory = Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.Feature
+            featCategory = Unique.DTO.Table.SwitchFeatureCode.FeatureCategory.User_Feature
         Else
             featCategory = SetTypeForPort
         End If
@@ -463,7 +463,7 @@ Partial Public Class ConfiguredSetDevice
             Dim physicalButtonGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(row(vDt.Fn(SetTypeVirtualButton.Fields.SetTypeButtonGUID, False)))
             Dim addLoc As List(Of ButtonAppearance) = Nothing
             Dim physicalButtonNumber As Integer
-            physicalButtonNumber = CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.PortNumber, False)))
+            physicalButtonNumber = CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.Virtual_Button_Number, False)))
 
             If CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.Button_Type, False))) = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                 ' Only the standard lookup is guarded. A missing key shows the message, leaves
@@ -495,7 +495,7 @@ Partial Public Class ConfiguredSetDevice
                 Dim app As ButtonAppearance
                 ' Starts as Typical on virtual button 0. The configured button type below may
                 ' overwrite the appearance and display.
-                app = New ButtonAppearance(ButtonAppearance.AppearanceType.Typical, physicalButtonNumber, CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.ChannelNumber, False))), CType(row(vDt.Fn(SetTypeVirtualButton.Fields.SetTypeButtonGUID, False)), Guid), CType(row(vDt.Fn(SetTypeVirtualButton.Fields.GUID, False)), Guid), type, 0)
+                app = New ButtonAppearance(ButtonAppearance.AppearanceType.Empty, physicalButtonNumber, CInt(row(vDt.Fn(SetTypeVirtualButton.Fields.Group_Number, False))), CType(row(vDt.Fn(SetTypeVirtualButton.Fields.SetTypeButtonGUID, False)), Guid), CType(row(vDt.Fn(SetTypeVirtualButton.Fields.GUID, False)), Guid), type, 0)
                 addLoc.Add(app)
                 ' Buttons not configured on this set keep the Typical appearance with no
                 ' ButtonDisplay.
@@ -503,7 +503,7 @@ Partial Public Class ConfiguredSetDevice
                     Select Case Me.GetButtonValue(Of SetBtn.ConfiguredSetButtonType)(SetBtn.Fields.ConfSetButtonType, physicalButtonNumber, type, 0, DataRowVersion.Current)
                         Case SetBtn.ConfiguredSetButtonType.Number
                             app.Appearance = ButtonAppearance.AppearanceType.Number
-                            app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.Label, physicalButtonNumber, type, 0, DataRowVersion.Current)
+                            app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.ButtonLabel, physicalButtonNumber, type, 0, DataRowVersion.Current)
                         Case SetBtn.ConfiguredSetButtonType.CPU
                             app.Appearance = ButtonAppearance.AppearanceType.CpuGroup
                             app.ButtonDisplay = Me.GetButtonValueTranslated(SetBtn.Fields.CallPickUpGroupGUID, physicalButtonNumber, type, 0, DataRowVersion.Current)

@@ -497,7 +497,7 @@ Partial Public Class ConfiguredSetDevice
         fieldList.Add(Common.Schema.DirectoryLine.Fields.LastDate.ToString)
         fieldList.Add(Common.Schema.DirectoryLine.Fields.LastWho.ToString)
         fieldList.Add(Common.Schema.DirectoryLine.Fields.ClassOfService.ToString)
-        fieldList.Add(Common.Schema.DirectoryLine.Fields.ClassMark.ToString)
+        fieldList.Add(Common.Schema.DirectoryLineProperties.Fields.ClassMark.ToString)
         fieldList.Add(Common.Schema.DirectoryLine.Fields.LCO.ToString)
         fieldList.Add(Common.Schema.DirectoryLine.Fields.Category20.ToString)
         fieldList.Add(Common.Schema.DirectoryLine.Fields.Category21.ToString)

@@ -83,7 +83,7 @@ Partial Public Class ConfiguredSetDevice
         fields.Add(SetMain.Fields.OjApplication.ToString)
         fields.Add(BillingAccount.Fields.DialoutCode.ToString)
         fields.Add(SetMain.Fields.Sfp.ToString)
-		fields.Add(DirectoryLine.Fields.AlternateNumber.ToString)
+		fields.Add(DirectoryLine.Fields.Alt_Number.ToString)
 		fields.Add(DirectoryLineProperties.Fields.MaleficCode.ToString)
         fields.Add(DirectoryLineProperties.Fields.IsShortNumberCall.ToString)
         Return fields
@@ -254,7 +254,7 @@ Partial Public Class ConfiguredSetDevice
             ' Deserialized once from the device row. It stays Nothing while the stored column is
             ' DBNull, so callers must check for Nothing. Setting the property saves immediately.
             If _scripts Is Nothing Then
-                Dim fld As Schema.View.ConfiguredSetDevice.Fields = Schema.View.ConfiguredSetDevice.Fields.Scripts
+                Dim fld As Schema.View.ConfiguredSetDevice.Fields = Schema.View.ConfiguredSetDevice.Fields.PendingScripts
                 If Not GetDeviceValue(fld, DataRowVersion.Current) Is DBNull.Value Then
                     Dim ser As New Serialize
                     _scripts = ser.DeserializeBinary(GetDeviceValue(fld, DataRowVersion.Current))
@@ -283,7 +283,7 @@ Partial Public Class ConfiguredSetDevice
     Public Sub SetScriptFieldToValue(ByVal tableName As String, ByVal columnName As String, ByVal value As Object, ByVal originalValue As Object, ByVal btnNumber As Integer, ByVal btnType As ButtonType, Optional ByVal overrideCurrentWithPrimaryKey As Boolean = False, Optional ByVal isFKM As Boolean = False, Optional ByVal appendToCurrent As Boolean = False, Optional ByVal primaryTableName As String = "", Optional ByVal rowState As Schema.SwitchScriptTableAssoc.DataRowState = Schema.SwitchScriptTableAssoc.DataRowState.Added, Optional ByVal doAsync As Boolean = True, Optional ByVal requestId As Guid = Nothing)
 
         ' Without switch scripting or a device type, no script is updated or queued.
-        If Not UseWopr OrElse GetDeviceValue(Schema.View.ConfiguredSetDevice.Fields.DeviceTypeId, DataRowVersion.Current) Is DBNull.Value Then Return
+        If Not UseWopr OrElse GetDeviceValue(Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current) Is DBNull.Value Then Return
 
         Dim scriptUpdated As Boolean
         ' The button kind is looked up on channel 0 only. A missing button gives Nothing, which

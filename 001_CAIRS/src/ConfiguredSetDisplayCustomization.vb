@@ -63,7 +63,7 @@ Public Class ConfiguredSetDisplayCustomization
             Dim orof As Integer = dtDisplay.Columns(dc.FnReadOnly).Ordinal
             Dim ocs As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.ColspanPosition)).Ordinal
             Dim odk As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.DisplayKey)).Ordinal
-            Dim ovn As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.VisiblePostion)).Ordinal
+            Dim ovn As Integer = dtDisplay.Columns(dc.Fn(DisplayCustomization.Fields.Position)).Ordinal
 
 
             Dim keyFound As Boolean = False

@@ -111,9 +111,9 @@ Public NotInheritable Class ConfiguredSetEWSD
     ''' 2 that shares button 1's number is kept.
     ''' </summary>
     Public Overrides Sub ConvertToDigital()
-        Dim btn2 As SetButton = GetButton(2, SetTypeButton.ButtonType.Standard)
-        If Not btn2 Is Nothing AndAlso GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 2)) <> GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 1)) Then
-            DeleteButton(2, SetTypeButton.ButtonType.Standard)
+        Dim btn2 As DataRow = GetButton(2, SetTypeButton.ButtonType.Standard)
+        If Not btn2 Is Nothing AndAlso GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 2, SetTypeButton.ButtonType.Standard)) <> GuidHelper.ObjectToGuid(GetButtonValue(ConfiguredSetButton.Fields.NumberPlanListingGUID, 1, SetTypeButton.ButtonType.Standard)) Then
+            DeleteButton(2, SetTypeButton.ButtonType.Standard, 0)
         End If
         If GetButton(2, SetTypeButton.ButtonType.Standard) Is Nothing Then
             ' add the 2nd button for backset

@@ -19,14 +19,14 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
     Public Overrides Function GetDevicePropertiesPaneViewableFields() As System.Collections.Generic.List(Of String)
         Dim _viewableFields As New System.Collections.Generic.List(Of String)
         _viewableFields.Add(Schema.SetMain.Fields.DevPort.ToString)
-        _viewableFields.Add(Schema.DirectoryLine.Fields.DN.ToString)
+        _viewableFields.Add(Schema.DirectoryLine.Fields.DirectoryLineDN.ToString)
         _viewableFields.Add(Schema.SetMain.Fields.SetName.ToString)
-        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.Cos.ToString)
-        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.ColRest.ToString)
+        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
+        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
         _viewableFields.Add(Schema.DirectoryLineProperties.Fields.Bir.ToString)
         _viewableFields.Add(Schema.DirectoryLineProperties.Fields.Car.ToString)
-        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.CosLkup.ToString)
-        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.ColRestLkup.ToString)
+        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString)
+        _viewableFields.Add(Schema.DirectoryLineProperties.Fields.CORNameGUID.ToString)
 
         Return _viewableFields
     End Function
@@ -36,7 +36,7 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
     End Function
 
     Public Sub New(setGuid As Guid)
-        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.EWSD, Schema.SetManagementDerived.ConfigurationType.Enhanced)
+        MyBase.New(setGuid, Unique.DTO.Table.Switch.SwitchType.EWSD, Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup)
         LoadSpdGrp()
     End Sub
 
@@ -52,13 +52,13 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
         If devicePropsGrid IsNot Nothing Then
             Dim portCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.SetMain.Fields.DevPort.ToString)
             portCol.Header.Caption = My.Resources.Messages.SwitchPortName_EWSD
-            Dim cosCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.Cos.ToString)
+            Dim cosCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
             cosCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_EWSD
-            Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.CosLkup.ToString)
+            Dim cosNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString)
             cosNameCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_EWSD & " Name"
-            Dim col As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.ColRest.ToString)
+            Dim col As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
             col.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionName_EWSD
-            Dim colRestNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.ColRestLkup.ToString)
+            Dim colRestNameCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.CORNameGUID.ToString)
             colRestNameCol.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionName_EWSD & " Name"
         End If
     End Sub
@@ -82,7 +82,7 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
         Dim fields = From f In ConfSetDeviceSchema.ViewFields Where f.PermName = colName Select f
         ' Only columns listed in ViewFields are written, using the table of the first match.
         If fields.Count > 0 Then
-            SetScriptFieldToValue(fields.First.TableName, colName, GetDeviceValueTranslated(colName, DataRowVersion.Current), PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.None, True, False, False, Schema.SwitchScriptTableAssoc.DataRowState.Modified, "", True)
+            SetScriptFieldToValue(fields.First.TableName, colName, GetDeviceValueTranslated(colName, DataRowVersion.Current), PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, True, False, False, Schema.SwitchScriptTableAssoc.DataRowState.Modified, "", True)
         End If
     End Sub
 
@@ -130,7 +130,7 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
                 Else
                     ' A parameter for any other table gets the device's DN from the button
                     ' with type None and index 0.
-                    value = GetButtonValueTranslated(Schema.View.ConfiguredSetButton.Fields.DN, PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.None, 0, DataRowVersion.Current)
+                    value = GetButtonValueTranslated(Schema.View.ConfiguredSetButton.Fields.DirectoryLineDN, PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
                 End If
 
                 If sai IsNot Nothing Then

@@ -60,7 +60,7 @@ Public Class ConfiguredSetImport
             If Column.ColumnName = "GUID" Then
             ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.SetButtonGUID.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.DirectoryNumber.ToString Then
-            ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.SetGUID.ToString Then
+            ElseIf Column.ColumnName = Schema.DirectoryLine.Fields.SetDevice_GUID.ToString Then
             Else
                 NewColumn = New DataColumn(Column.ColumnName, Column.DataType)
                 TransferPropertiesToColumn("DirectoryLine", Column.ColumnName, NewColumn, False, True)
@@ -70,7 +70,7 @@ Public Class ConfiguredSetImport
 
         For Each Column In SetRecord.Tables("DirectoryLineProperties").Columns
             If Column.ColumnName = "GUID" Then
-            ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.DirectoryLineGUID.ToString Then
+            ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.DirectoryLine_FK.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.DirectoryLinePropertyTypeGUID.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.Name.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.Extension.ToString Then

@@ -23,7 +23,7 @@ Public Class ConfiguredSetSL100
         Dim fields As List(Of String) = MyBase.GetNumberButtonPropertiesPaneViewableFields()
         fields.Add(DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())
         fields.Add(DirectoryLineProperties.Fields.Customer_Group.ToString())
-        fields.Add(DirectoryLineProperties.Fields.SubGroup.ToString())
+        fields.Add(DirectoryLineProperties.Fields.Customer_SubGroup.ToString())
         fields.Add(DirectoryLine.Fields.CallForwardAllNumber.ToString())
         fields.Add(DirectoryLine.Fields.CallForwardBusyNumber.ToString())
         fields.Add(DirectoryLine.Fields.CallForwardNoAnswerNumber.ToString())
@@ -45,7 +45,7 @@ Public Class ConfiguredSetSL100
     Public Overrides Function GetDevicePropertiesPaneViewableFields() As List(Of String)
         Dim fields As List(Of String) = MyBase.GetDevicePropertiesPaneViewableFields()
         fields.Remove(DirectoryLineProperties.Fields.COSNameGUID.ToString())
-        fields.Remove(DirectoryLineProperties.Fields.CoveragePath.ToString())
+        fields.Remove(DirectoryLineProperties.Fields.Coverage_Path_1.ToString())
         fields.Remove(DirectoryLineProperties.Fields.ClassOfServiceDescription.ToString())
         fields.Remove(DirectoryLine.Fields.VoiceMailNumber.ToString())
         ' The line equipment number is shown only when the set type has a category.

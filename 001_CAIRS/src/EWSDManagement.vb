@@ -21,7 +21,7 @@ Friend Class EWSDManagement
     ''' Determines which of the fields should update only the button record that was modified instead of applying to 
     ''' all appropriate buttons on the set 
     ''' </summary>
-    Public CurrentButtonOnlyFields() As String = {Common.Schema.DirectoryLineProperties.Fields.DirectoryNumber.ToString}
+    Public CurrentButtonOnlyFields() As String = {Common.Schema.DirectoryLine.Fields.DirectoryNumber.ToString}
 
 #End Region
 
@@ -158,7 +158,7 @@ Friend Class EWSDManagement
     ''' </summary>
     Public Sub HandleGetNumberButtonPropertiesPaneViewableFields(ByVal viewableFlds As List(Of String))
         If _confSet.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.MultilineHuntGroup Then
-            viewableFlds.Add(Common.Schema.DirectoryLineProperties.Fields.DirectoryNumber.ToString)
+            viewableFlds.Add(Common.Schema.DirectoryLine.Fields.DirectoryNumber.ToString)
         End If
     End Sub
 
@@ -167,7 +167,7 @@ Friend Class EWSDManagement
     ''' field. The last five fields are added only for the multiline hunt group category.
     ''' </summary>
     Public Sub HandleGetDevicePropertiesPaneViewableFields(ByVal lst As List(Of String))
-        lst.Add(Common.Schema.DirectoryLineProperties.Fields.Status.ToString)
+        lst.Add(Common.Schema.DirectoryLine.Fields.Active_Or_Suspended.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.COSNameGUID.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString)
@@ -175,7 +175,7 @@ Friend Class EWSDManagement
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.NACName.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.NAC.ToString)
         lst.Add("Features")
-        lst.Add(Common.Schema.CallPickUpGroupMember.Fields.DirectoryNumber.ToString)
+        lst.Add(Common.Schema.DirectoryLine.Fields.DirectoryNumber.ToString)
         lst.Add(Common.Schema.DirectoryLineProperties.Fields.PortGUID.ToString)
         If _confSet.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.MultilineHuntGroup Then
             lst.Add(Common.Schema.SetMain.Fields.PilotNumber.ToString)
@@ -230,12 +230,12 @@ Friend Class EWSDManagement
     ''' with a feature GUID. In every other case IsLastAnalog is reset to False.
     ''' </summary>
     Public Sub HandleDeleteNumberButton(ByVal btnNumber As Integer, ByVal btnType As DTO.Table.SetTypeButton.ButtonType, ByVal btnChannel As Integer, Optional ByVal deletingEntireSet As Boolean = False)
-        If _confSet.SetTypeForPort = Unique.CAIRS.Common.Schema.SetType.CategoryType.MultilineHuntGroup AndAlso btnNumber > _confSet.PrimaryKey AndAlso Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(_confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.FeatureGUID, btnNumber, btnType)) Then
+        If _confSet.SetTypeForPort = Unique.CAIRS.Common.Schema.SetType.CategoryType.MultilineHuntGroup AndAlso btnNumber > _confSet.PrimaryKey AndAlso Not Unique.Utilities.GuidHelper.IsGuidValueEmpty(_confSet.GetButtonValue(Common.Schema.View.ConfiguredSetButton.Fields.SetButtonFeatureGuid, btnNumber, btnType)) Then
             Using m_lastAnalogAppearanceManager As New LastAnalogAppearanceManager(_confSet)
                 _isLastAnalog = m_lastAnalogAppearanceManager.IsLastAnalogAppearance(btnNumber, btnType)
                 If _isLastAnalog Then
                     Dim dirGuid As Guid = _confSet.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.DirectoryLineGUID, btnNumber, btnType)
-                    Dim fGuid As Guid = _confSet.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.FeatureGUID, btnNumber, btnType)
+                    Dim fGuid As Guid = _confSet.GetButtonValue(Of Guid)(Common.Schema.View.ConfiguredSetButton.Fields.SetButtonFeatureGuid, btnNumber, btnType)
                     ' Any pending entry for this directory line is removed first, so the line ends
                     ' up with a single Deleted entry.
                     For i As Integer = ModifiedAnalogAppearances.Count - 1 To 0 Step -1

@@ -26,7 +26,7 @@ Partial Public Class FrmAS5300Main
         Public Const SwitchLoadCached As String = "Load Cached Data"
     End Class
 
-    Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+    Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, Optional ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate = Nothing)
         MyBase.New(p_callBack, New Common.Actions.AS5300Phone, GetSettings(displayOption), deleteFunction)
         InitializeComponent()
 
@@ -195,7 +195,7 @@ Partial Public Class FrmAS5300Main
         Else
             ' With rows present, the order is prefilled from the first table and tagged with this
             ' record's GUID.
-            buildFromOutside = New FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Common.WorkOrders.woDataComponents.componentType.AS5300)
+            buildFromOutside = New FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Common.WorkOrders.woDataComponents.componentType.AS5300Set)
             buildFromOutside.recGuid = m_detailRecordGUID
 
         End If

@@ -120,7 +120,7 @@ Public Class FrmBillingRunMain
     Private Function ShowErrorIfFinalized() As Boolean
         ' A run counts as finalized whenever FinalizeDate holds a date. A return of True means the
         ' message was shown and the caller should stop.
-        Dim finalizeDate As Date? = TryDate(m_frmDetails(Table.BillingPeriodRun.Fields.FinalizeDate.ToString))
+        Dim finalizeDate As Date? = TryDate(m_frmDetails(BillingPeriodRun.Fields.Finalize_Date.ToString))
         If finalizeDate.HasValue Then
             DisplayMessage.Show("This billing run has already been finalized.")
             Return True
@@ -134,7 +134,7 @@ Public Class FrmBillingRunMain
     ''' no CommitDate.
     ''' </summary>
     Private Function ShowErrorIfNotCommitted() As Boolean
-        Dim commitDate As Date? = TryDate(m_frmDetails(Table.BillingPeriodRun.Fields.CommitDate.ToString))
+        Dim commitDate As Date? = TryDate(m_frmDetails(BillingPeriodRun.Fields.Commit_Date.ToString))
         If commitDate.HasValue = False Then
             DisplayMessage.Show("This billing run has not been committed yet.")
             Return True
@@ -180,7 +180,7 @@ Public Class FrmBillingRunMain
         ' The request carries only the GUID and the chosen ExchangeDate, so unsaved edits are not
         ' sent. That is why pending changes are saved first.
         updateModel.HashTable("GUID") = m_frmDetails.GuidFieldValue
-        updateModel.HashTable(Table.BillingPeriodRun.Fields.ExchangeDate.ToString) = effectiveDate
+        updateModel.HashTable(BillingPeriodRun.Fields.Effective_Date_For_Exchange_Rate.ToString) = effectiveDate
         ' On success the shared completion refreshes the form and starts the CES process monitor.
         WinController.TransferControlAsync(updateModel, AddressOf InitializeAndMonitorBillingCESProcess, "Adjusting Rates.")
     End Sub
@@ -248,7 +248,7 @@ Public Class FrmBillingRunMain
         Dim WarnUser As Boolean
         Dim ds_ As DataSet = m_frmDetails.DataSetInModel
 
-        Dim BillRunStartDate As Date? = TryDate(m_frmDetails(Table.BillingPeriodRun.Fields.CommitDate.ToString))
+        Dim BillRunStartDate As Date? = TryDate(m_frmDetails(BillingPeriodRun.Fields.Commit_Date.ToString))
 
         ' With no CommitDate, the run always warns and the aggregate is not read.
         If BillRunStartDate.HasValue = False Then

@@ -23,7 +23,7 @@ Public Class FrmBulkImportProjectMain
         Public Const ImportDataGroup As String = "Import Data"
     End Class
 
-    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, Optional ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate = Nothing)
         MyBase.New(p_callBack, New Unique.CAIRS.Common.Actions.BulkImportProject(), FrmBulkImportProjectMain.GetSettings(displayOption), deleteFunction)
         InitializeComponent()
     End Sub
@@ -139,7 +139,7 @@ Public Class FrmBulkImportProjectMain
             End If
         Else
             'set callback to wo1.FormCallBack
-            BuildWo = New FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.BulkImportProject)
+            BuildWo = New FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Bulk_Import_Project)
             BuildWo.recGuid = m_detailRecordGUID
         End If
 

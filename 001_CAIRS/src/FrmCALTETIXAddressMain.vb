@@ -62,7 +62,7 @@ Public Class FrmCALTETIXAddressMain
     Private Function GetSwitchGuid() As Guid
         ' The switch Guid is read from the detail form's current guid_sw field value, converted by
         ' ObjectToGuid.
-        Return ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.CALTETIXAddress.Fields.guid_sw.ToString))
+        Return ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.CALTETIXAddress.Fields.SwitchGUID.ToString))
     End Function
     Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails
         Return New FrmCALTETIXAddressDetail

@@ -62,7 +62,7 @@ Public Class FrmCALTETIXStationMain
     Private Function GetSwitchGuid() As Guid
         ' The switch GUID is read from the details editor's current GUID_Switch value, not from
         ' the list row.
-        Return GuidHelper.ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(CALTETIXStation.Fields.GUID_Switch.ToString, True))
+        Return GuidHelper.ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(CALTETIXStation.Fields.SwitchGUID.ToString, True))
 
     End Function
 

@@ -48,7 +48,7 @@ Public Class FrmCellPhoneMain
         Return m_actionCellPhone
     End Function
 
-    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, Optional ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate = Nothing)
         MyBase.New(p_callBack, GetCellPhoneActions(), GetSettings(displayOption), deleteFunction)
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -222,7 +222,7 @@ Public Class FrmCellPhoneMain
                 Exit Sub
             End If
         Else
-            woDataLine = New FrmParent_WorkOrderMain.BuildWoFromOutside(dtSourceInfo, woDataComponents.componentType.CompanyDirectory)
+            woDataLine = New FrmParent_WorkOrderMain.BuildWoFromOutside(dtSourceInfo, woDataComponents.componentType.Cell_Phone)
             woDataLine.recGuid = m_detailRecordGUID
         End If
 

@@ -73,12 +73,12 @@ Public Class FrmCircuitDetail
     Private Sub BeforeLoadCallAccounts(sender As Object, e As BeforeLoadCallAccountsEventArgs)
         Dim item As New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo()
         ' The circuit Name is used as the directory number, trimmed.
-        item.DirectoryNumber = StringManip.ObjectToString(Me.Item(Circuit.Fields.Name.ToString)).Trim()
+        item.DirectoryNumber = StringManip.ObjectToString(Me(Circuit.Fields.Name.ToString)).Trim()
         item.BilledAssignmentGUID = BilledAssignmentGUIDInModel
         ' Without a billed assignment there is nothing to link, so the list is left unchanged.
         If item.BilledAssignmentGUID = Guid.Empty Then Return
 
-        item.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.CircuitOwnerAppearance
+        item.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.Circuit
         item.IsPrimaryListing = True
         e.LstNumbersToLoad.Add(item)
     End Sub
@@ -237,7 +237,7 @@ Public Class FrmCircuitDetail
 
     Private Function CreateSegmentForm() As Frm_SettingsSegmentMain
         Dim parentSiteGuid As Guid
-        parentSiteGuid = GuidHelper.ObjectToGuid(Me.Item(circuit.Fields.ParentSiteGUID.ToString))
+        parentSiteGuid = GuidHelper.ObjectToGuid(Me(circuit.Fields.ParentSiteGUID.ToString))
         ' ReloadSegmentList is passed as the callback so the segment list refreshes after the
         ' segment form makes changes.
         Dim frmCurrentDetail As New Frm_SettingsSegmentMain(AddressOf Me.ReloadSegmentList, 0, Nothing, m_WorkOrderInfo)
@@ -270,7 +270,7 @@ Public Class FrmCircuitDetail
         Dim childBand As ControlUtilities.GridTreeController.ZenleMexBand
         childBand = Me.m_treeSegments.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("Connectivity.LIST", Nothing, Nothing, Nothing, Nothing, "Connectivity"), False)
         ' Connectivity rows are matched to their parent segment row by the segment GUID.
-        childBand.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(View.SegmentList.AdditionalFields.GUID.ToString, "GUID"))
+        childBand.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(Segment.Fields.GUID.ToString, "GUID"))
 
         'Load our data
         Me.m_treeSegments.LoadData(Me.GuidFieldValue)

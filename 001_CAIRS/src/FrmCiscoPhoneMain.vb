@@ -27,7 +27,7 @@ Public Class FrmCiscoPhoneMain
     ''' </summary>
     Private m_frmCiscoPhoneDetail As FrmCiscoPhoneDetail
 
-    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+    Public Sub New(ByVal p_callBack As Callback, ByVal displayOption As Long, Optional ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate = Nothing)
         MyBase.new(p_callBack, New Unique.CAIRS.Common.Actions.CiscoPhone(), GetSettings(displayOption), deleteFunction)
         InitializeComponent()
         ' Cleared after base construction. CreateDetailsForm casts this value and marks the record
@@ -234,7 +234,7 @@ Public Class FrmCiscoPhoneMain
             objBuildWorkOrder = Nothing
         Else
 
-            objBuildWorkOrder = New CAIRS.FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CiscoPhone)
+            objBuildWorkOrder = New CAIRS.FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CiscoSet)
             objBuildWorkOrder.recGuid = m_detailRecordGUID
 
 

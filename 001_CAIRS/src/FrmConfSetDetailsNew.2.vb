@@ -68,7 +68,7 @@ Partial Class FrmConfSetDetailsNew
         If Not ds.Tables("PortAvailBySwitchAndSite_Unrsrv").Rows.Count >= 1 Then
             Return False
         Else
-            portName = Convert.ToString(ds.Tables("PortAvailBySwitchAndSite_Unrsrv").Rows(0)(PortDetail.Fields.Name.ToString))
+            portName = Convert.ToString(ds.Tables("PortAvailBySwitchAndSite_Unrsrv").Rows(0)(PortDetail.Fields.Port_Name.ToString))
             Return True
         End If
 
@@ -109,8 +109,8 @@ Partial Class FrmConfSetDetailsNew
                 If CType(scriptValueByState.ProposedValue, Byte) = 1 Then
                     Dim portGuid As Guid = GuidHelper.ObjectToGuid(amcDetails.CurrentFieldValue(SetMain.Fields.CrossConnectEditor.ToString, True, False, False))
                     If portGuid = Guid.Empty Then
-                        DisplayMessage.ShowMessage("No port on set. Dedicated plant type cannot be " + CrossConnect.DedicatedPlant.Yes.ToString() + ". Type changed to " + CrossConnect.DedicatedPlant.No.ToString(), MsgBoxStyle.Information, Nothing)
-                        FacilitiesConnectivityControl1.DedicatedPlantType = CrossConnect.DedicatedPlant.No
+                        DisplayMessage.ShowMessage("No port on set. Dedicated plant type cannot be " + Unique.DTO.Table.CrossConnect.DedicatedPlant.Yes.ToString() + ". Type changed to " + Unique.DTO.Table.CrossConnect.DedicatedPlant.No.ToString(), MsgBoxStyle.Information, Nothing)
+                        FacilitiesConnectivityControl1.DedicatedPlantType = Unique.DTO.Table.CrossConnect.DedicatedPlant.No
                     Else
                         FacilitiesConnectivityControl1.PortGuid = portGuid
                     End If
@@ -190,7 +190,7 @@ Partial Class FrmConfSetDetailsNew
         ' cannot be raised before anything listens for it.
         AddHandler FacilitiesConnectivityControl1.LoadFacilitiesCompleted, AddressOf LoadConnectivityCompleted
         Try
-            FacilitiesConnectivityControl1.LoadByRecordGuidAsync(confSet.ResolvedSetGuid, Assignment.Fields.[Set], Guid.Empty, Nothing)
+            FacilitiesConnectivityControl1.LoadByRecordGuidAsync(confSet.ResolvedSetGuid, Assignment.Fields.SetGUID, Guid.Empty, Nothing)
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
             MdiContainer.Close()

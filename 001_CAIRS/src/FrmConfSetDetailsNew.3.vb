@@ -31,7 +31,7 @@ Partial Public Class FrmConfSetDetailsNew
                 ' type goes straight to the save with rollbackConnectivity False.
                 If origDedPlantType = Unique.DTO.Table.CrossConnect.DedicatedPlant.Dedicated OrElse origDedPlantType = Unique.DTO.Table.CrossConnect.DedicatedPlant.Undedicated Then
 
-                    Dim origPortGUID As Guid = GuidHelper.ObjectToGuid(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.PortGUID.ToString, DataRowVersion.Original))
+                    Dim origPortGUID As Guid = GuidHelper.ObjectToGuid(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString, DataRowVersion.Original))
                     ' DBNull and an empty string are both read as "", so a field that went from
                     ' DBNull to empty does not count as a change. For example, an original room of
                     ' DBNull and a new room of "" compare equal.
@@ -39,7 +39,7 @@ Partial Public Class FrmConfSetDetailsNew
                     Dim origRoom As String = SaveConnectivity_GetString(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Room.ToString, DataRowVersion.Original))
                     Dim origRack As String = SaveConnectivity_GetString(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Rack.ToString, DataRowVersion.Original))
 
-                    Dim newPG As Guid = GuidHelper.ObjectToGuid(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.PortGUID.ToString))
+                    Dim newPG As Guid = GuidHelper.ObjectToGuid(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString))
                     Dim newCo As String = SaveConnectivity_GetString(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Co.ToString))
                     Dim newRoom As String = SaveConnectivity_GetString(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Room.ToString))
                     Dim newRack As String = SaveConnectivity_GetString(Me.FacilitiesConnectivityControl1.amcDetails.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Rack.ToString))

@@ -44,7 +44,7 @@ Partial Public Class FrmConfSetDetailsNew
             End If
         End If
         ' Generic sets have no connectivity section.
-        If confSet.ConfigurationType <> Common.Schema.SetManagementDerived.ConfigurationType.GenericSet Then
+        If confSet.ConfigurationType <> Common.Schema.SetManagementDerived.ConfigurationType.ConfiguredSet Then
             LoadConnectivity()
 
         End If
@@ -97,7 +97,7 @@ Partial Public Class FrmConfSetDetailsNew
     End Sub
     Private Sub amcDetails_GridBeforeCellActivate(ByVal sender As Object, ByVal e As CancelableCellEventArgs) _
         Handles amcDetails.GridBeforeCellActivate
-        If e.Cell.Column.Key = Common.Schema.SetMain.Fields.SwitchGUID.ToString OrElse e.Cell.Column.Key = Common.Schema.SetMain.Fields.SiteGUID.ToString OrElse e.Cell.Column.Key = Common.Schema.DirectoryLine.Fields.Number.ToString Then
+        If e.Cell.Column.Key = Common.Schema.SetMain.Fields.SwitchGUID.ToString OrElse e.Cell.Column.Key = Common.Schema.SetMain.Fields.SiteGUID.ToString OrElse e.Cell.Column.Key = Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID.ToString Then
             ' After account, equipment or customer code edits, the switch, site and number cells
             ' stay locked until the record is saved. The notification is created only while none
             ' exists, so repeated attempts open no extra windows. The cell is cancelled either
@@ -238,7 +238,7 @@ Partial Public Class FrmConfSetDetailsNew
     ''' reloaded.
     ''' </summary>
     Private Sub confSetSiteChangedCompleted(s As Object, e As Unique.Utilities.ModelState)
-        If confSet.ConfigurationType <> Common.Schema.SetManagementDerived.ConfigurationType.GenericSet Then
+        If confSet.ConfigurationType <> Common.Schema.SetManagementDerived.ConfigurationType.ConfiguredSet Then
             If e.Exception IsNot Nothing Then
                 confSet.DeviceRow.SetColumnError(confSet.ConfSetDeviceSchema.Fn(Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, False), "An error occurred while trying to validate this switch's association to this site")
                 Return

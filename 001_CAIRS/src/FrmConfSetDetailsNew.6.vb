@@ -251,7 +251,7 @@ Partial Public Class FrmConfSetDetailsNew
                     ' number and type.
                     If s Is amcDetails Then
                         NumPrimaryKey = confSet.PrimaryKey
-                        buttonType = Unique.DTO.Table.SetTypeButton.ButtonType.Undefined
+                        buttonType = Unique.DTO.Table.SetTypeButton.ButtonType.Standard
                     Else
                         NumPrimaryKey = confSet.SelectedAppearance.ButtonNumber
                         buttonType = confSet.SelectedAppearance.ButtonType

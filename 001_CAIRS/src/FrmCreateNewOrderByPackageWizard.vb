@@ -373,7 +373,7 @@ Public Class FrmCreateNewOrderByPackageWizard
                     If ugr.Selected OrElse ugr.IsActiveRow Then
                         ' The assignment grid must have a GUID column holding a Guid.
                         Dim gdCompoonentGUID As Guid = CType(ugr.Cells.Item("GUID").Value, Guid)
-                        Dim ptCompoonentType As Unique.Framework.Orders.Keys.Component
+                        Dim ptCompoonentType As Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType
                         ' The component type is resolved only for Set Device. Other types leave it
                         ' at the enum default, and FillInsertBeginData reads it only for Set
                         ' Device.
@@ -383,12 +383,12 @@ Public Class FrmCreateNewOrderByPackageWizard
                             ' is treated as a plain set device.
                             Select Case strDevtype
                                 Case Is = "AS5300"
-                                    ptCompoonentType = Unique.Framework.Orders.Keys.Component.AS5300
+                                    ptCompoonentType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AS5300Set
                                 Case Is = "Cisco"
-                                    ptCompoonentType = Unique.Framework.Orders.Keys.Component.Cisco
+                                    ptCompoonentType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CiscoSet
                                 Case Else
                                     strDevtype = "Set Device"
-                                    ptCompoonentType = Unique.Framework.Orders.Keys.Component.SetDevice
+                                    ptCompoonentType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Set_Device
                             End Select
                         End If
                         Dim objCompony As ComponentInfo = New ComponentInfo
@@ -463,12 +463,12 @@ Public Class FrmCreateNewOrderByPackageWizard
                     ' take items 0 and 1.
                     Dim objcomponentInfo As ComponentInfo = m_lstComponent.Item(iRowIndex - 1)
                     Dim gdcomponentGUID As Guid = objcomponentInfo.ComponentGUID
-                    Dim ptcomponent As Unique.Framework.Orders.Keys.Component = objcomponentInfo.ComponentType
+                    Dim ptcomponent As Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType = objcomponentInfo.ComponentType
                     Select Case m_packageType
                         Case Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageType.Set_Device
-                            If ptcomponent = Unique.Framework.Orders.Keys.Component.AS5300 Then
+                            If ptcomponent = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AS5300Set Then
                                 newRow.Item(schemaPkg.Fn(Unique.CAIRS.Common.Schema.WorkPackage.Fields.AS5300_Guid, False)) = gdcomponentGUID
-                            ElseIf ptcomponent = Unique.Framework.Orders.Keys.Component.Cisco Then
+                            ElseIf ptcomponent = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CiscoSet Then
                                 newRow.Item(schemaPkg.Fn(Unique.CAIRS.Common.Schema.WorkPackage.Fields.Cisco_Device_Guid, False)) = gdcomponentGUID
                             Else
                                 newRow.Item(schemaPkg.Fn(Unique.CAIRS.Common.Schema.WorkPackage.Fields.Set_Device_Guid, False)) = gdcomponentGUID
@@ -966,7 +966,7 @@ Public Class FrmCreateNewOrderByPackageWizard
     Private Class ComponentInfo
 
         Property ComponentGUID As Guid
-        Property ComponentType As Unique.Framework.Orders.Keys.Component
+        Property ComponentType As Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType
 
     End Class
 #End Region

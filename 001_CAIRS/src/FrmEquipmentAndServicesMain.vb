@@ -33,7 +33,7 @@ Public Class FrmEquipmentAndServicesMain
 
         ' With a Nothing argument, or any option other than Equipment, the ribbon gets the service
         ' images.
-        If e IsNot Nothing AndAlso e.DisplayOptionForForm = FormDisplayOptions.Equipment Then
+        If e IsNot Nothing AndAlso e.DisplayOptionForForm = FrmEquipmentAndServicesMenu.FormDisplayOption.ShowForEquipment Then
             small = My.Resources.Images.E_S_32
             large = My.Resources.Images.E_S_Configuration_32
         Else
@@ -80,7 +80,7 @@ Public Class FrmEquipmentAndServicesMain
         Get
             ' A missing menu item counts as a service type.
             If p_menuItem IsNot Nothing AndAlso
-                p_menuItem.FormDisplayOption = FormDisplayOptions.Equipment Then
+                p_menuItem.FormDisplayOption = FrmEquipmentAndServicesMenu.FormDisplayOption.ShowForEquipment Then
                 Return False
             Else
                 Return True

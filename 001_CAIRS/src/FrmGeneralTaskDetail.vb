@@ -101,7 +101,7 @@ Public Class FrmGeneralTaskDetail
     ''' Only master name edits matter, because they feed the directory number of the customer codes.
     ''' </summary>
     Private Sub amcSubFormDerived_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcSubFormDerived.GridAfterCellUpdate
-        If e.Cell.Column.Key = GeneralTaskMain.Fields.MasterName.ToString Then
+        If e.Cell.Column.Key = GeneralTaskMain.Fields.Task_Name.ToString Then
             Me.ManageNameUpdated()
 
         End If
@@ -125,11 +125,11 @@ Public Class FrmGeneralTaskDetail
         Dim callingNumber As New Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo
 
         ' The directory number is the trimmed master name, read from the current form value.
-        callingNumber.DirectoryNumber = StringManip.ObjectToString(Me(fn.Fn(GeneralTaskMain.Fields.MasterName, False), True, False)).Trim
+        callingNumber.DirectoryNumber = StringManip.ObjectToString(Me(fn.Fn(GeneralTaskMain.Fields.Task_Name, False), True, False)).Trim
         callingNumber.BilledAssignmentGUID = Me.BilledAssignmentGUIDInModel
         ' Without a billed assignment there is nothing to load, so no number is added to the list.
         If (callingNumber.BilledAssignmentGUID = Guid.Empty) Then Return
-        callingNumber.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.GeneralTask
+        callingNumber.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.General_Task
 
         callingNumber.IsPrimaryListing = True
         e.LstNumbersToLoad.Add(callingNumber)
@@ -149,7 +149,7 @@ Public Class FrmGeneralTaskDetail
 
         ' Passed as the key of the organisation field that the sync helper overwrites when an
         ' account change brings a new organisation.
-        Dim masterLocalGuid As String = GeneralTaskMain.Fields.Organization.ToString
+        Dim masterLocalGuid As String = GeneralTaskMain.Fields.OrganizationGUID.ToString
         OrganizationSyncHelper.UpdateOrgGuidFromAccountManagementChange(Me.amcDetails,
                                                                         masterLocalGuid, e,
                                                                         accountsource)
@@ -189,20 +189,20 @@ Public Class FrmGeneralTaskDetail
 
     Private Sub LoadDetails_AfterLoad_ManageAutoNumber()
         Dim amcFillManager As New ControlUtilities.AMC.FillManager(Me.amcDetails)
-        amcFillManager.AutoFillWorkOrderInfoIfNeeded(GeneralTaskMain.Fields.CaseNumber.ToString,
-                                                            GeneralTaskMain.Fields.Organization.ToString,
-                                                             GeneralTaskMain.Fields.WorkCenter.ToString)
+        amcFillManager.AutoFillWorkOrderInfoIfNeeded(GeneralTaskMain.Fields.SiteGUID.ToString,
+                                                            GeneralTaskMain.Fields.OrganizationGUID.ToString,
+                                                             GeneralTaskMain.Fields.SubscriberGUID.ToString)
 
         If Me.IsNewRecord Then
             ' A missing or unreadable flag counts as False, so the master name is left as it is.
             Dim automaticallySet As Boolean = ConvHelper.TryBoolean(Me.ModelState.HashTable("Automatic By Setting"), False)
 
             If automaticallySet Then
-                Me.amcDetails.CurrentFieldValue(GeneralTaskMain.Fields.MasterName.ToString, False, False, True) = "Automatic By Setting"
+                Me.amcDetails.CurrentFieldValue(GeneralTaskMain.Fields.Task_Name.ToString, False, False, True) = "Automatic By Setting"
             End If
 
             ' Date only, so a new task received at 14:35 gets today with time 00:00.
-            Me.amcDetails.CurrentFieldValue(GeneralTaskMain.Fields.ReceivedDate.ToString, False, False, True) = Date.Now.Date
+            Me.amcDetails.CurrentFieldValue(GeneralTaskMain.Fields.Open_Date.ToString, False, False, True) = Date.Now.Date
 
 
         End If
@@ -215,7 +215,7 @@ Public Class FrmGeneralTaskDetail
         ' bound to the same control.
         ObjectHelper.DisposeExistingObject(Me.NoteHelper)
 
-        Me.NoteHelper = New Note.NoteManager(Me.NoteManagerControl1, Me.amcDetails.TableName)
+        Me.NoteHelper = New UIHelper.Note.NoteManager(Me.NoteManagerControl1, Me.amcDetails.TableName)
 
         Me.NoteHelper.LoadNotesAsync(Me.GuidFieldValue, Me.IsNewRecord)
 

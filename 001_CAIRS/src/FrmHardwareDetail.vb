@@ -77,13 +77,13 @@ Public Class FrmHardwareDetail
         Dim hw As New Schema.Hardware
         Dim item As New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo
 
-        item.DirectoryNumber = StringManip.ObjectToString(Me.Item(hw.Fn(Schema.Hardware.Fields.DirectoryNumber, False), True, False)).Trim
+        item.DirectoryNumber = StringManip.ObjectToString(Me(hw.Fn(Schema.Hardware.Fields.DirectoryNumber, False), True, False)).Trim
         item.BilledAssignmentGUID = Me.BilledAssignmentGUIDInModel
 
         ' A record without a billed assignment adds no number, so the customer code grid gets
         ' nothing to load for it.
         If item.BilledAssignmentGUID <> Guid.Empty Then
-            item.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.HardwareEnhanced
+            item.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.Hardware
             item.IsPrimaryListing = True
             e.LstNumbersToLoad.Add(item)
         End If

@@ -105,18 +105,18 @@ Public Class FrmJuniorScriptPrompts
 
         End If
 
-        m_scriptCollection.AddItemToCollection(feature, btnNumber, btnType, m_confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SWITCH_GUID, DataRowVersion.Current), featureGuidColumn)
+        m_scriptCollection.AddItemToCollection(feature, btnNumber, btnType, m_confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current), featureGuidColumn)
 
     End Sub
 
     Public Sub LoadFeatureKeyTemplate(ByVal feature As DataRow, ByVal scriptType As JuniorScripts.ScriptType)
         'The feature is a record in the SwitchFeatures datatable.  We can't up cast since it is not a building key
 
-        Dim btnNumber As Integer = CInt(feature(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.BTNNUMBER.ToString()))
+        Dim btnNumber As Integer = CInt(feature(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Button_Number.ToString()))
         ' The stored button type must fit in a Byte, or the conversion throws.
-        Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CByte(feature(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.BTNTYPE.ToString()))
+        Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CByte(feature(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Button_Type.ToString()))
 
-        LoadFeature(feature, btnNumber, btnType, scriptType, Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.KEYTEMPLATEGUID.ToString())
+        LoadFeature(feature, btnNumber, btnType, scriptType, Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeaureCodeGUID.ToString())
 
     End Sub
 
@@ -151,7 +151,7 @@ Public Class FrmJuniorScriptPrompts
 
             ' When a feature table was given, this replaces any collection built through
             ' LoadFeature.
-            m_scriptCollection = New JuniorScripts.ScriptCollection(m_featTable, m_btnNumber, m_btnType, m_confSet, scriptType, m_confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SWITCH_GUID, DataRowVersion.Current))
+            m_scriptCollection = New JuniorScripts.ScriptCollection(m_featTable, m_btnNumber, m_btnType, m_confSet, scriptType, m_confSet.GetDeviceValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
 
         End If
 

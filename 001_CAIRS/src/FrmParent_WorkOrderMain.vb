@@ -174,19 +174,19 @@ Public Class FrmParent_WorkOrderMain
     ''' The ClsComponent.ComponentType value and WorkOrders.woDataComponents.componentType are using
     ''' a one to one matching scheme.</remarks>
     Public Sub ActivateComponentsInList(lstWorkFlowComponents As List(Of woDataComponents.componentType))
-        dcSetDevice.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.SetDevices)
-        dcCircuit.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Circuits)
-        dcSubscriber.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Subscribers)
+        dcSetDevice.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Set_Device)
+        dcCircuit.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Circuit)
+        dcSubscriber.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Subscriber)
         dcHardware.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Hardware)
-        dcStandardSetDevice.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.StandardSetDevice)
-        dcBulkImportProject.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.BulkImportProject)
-        dcAccount.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.BillingAccounts)
-        dcCellPhone.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.CellPhones)
-        dcAuthCode.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.AuthCodes)
+        dcStandardSetDevice.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Standard_Set_Device)
+        dcBulkImportProject.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Bulk_Import_Project)
+        dcAccount.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Account)
+        dcCellPhone.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Cell_Phone)
+        dcAuthCode.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Auth_Code)
         dcGeneral.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.General)
-        dcLandRadio.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.LandRadios)
-        dcAS5300Set.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.AS5300Sets)
-        dcCiscoSet.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.CiscoSets)
+        dcLandRadio.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.Land_Radio)
+        dcAS5300Set.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.AS5300Set)
+        dcCiscoSet.IsActive = lstWorkFlowComponents.Contains(woDataComponents.componentType.CiscoSet)
         RefreshRibbon_Components(Nothing)
     End Sub
 #End Region
@@ -770,7 +770,7 @@ Public Class FrmParent_WorkOrderMain
     End Sub
 
     Private Sub AfterDataLoadedSuccessfully()
-        RefreshRibbon(DetailForm.WorkOrderClass.CurrentWOStatus, DTO.Table.Switch.SwitchType.Undefined)
+        RefreshRibbon(DetailForm.WorkOrderClass.CurrentWOStatus, DTO.Table.Switch.SwitchType.Unknown)
 
     End Sub
 
@@ -1061,7 +1061,7 @@ Public Class FrmParent_WorkOrderMain
         ' The details form is attached before any refresh so it is shown inside this form.
         m_frmDetails.MdiParent = Me
         If refreshDataNeeded Then
-            RefreshRibbon(DetailForm.WorkOrderClass.CurrentWOStatus, DTO.Table.Switch.SwitchType.Undefined)
+            RefreshRibbon(DetailForm.WorkOrderClass.CurrentWOStatus, DTO.Table.Switch.SwitchType.Unknown)
             ReloadRecords()
         End If
         ShowDetailsFromRibbon()
@@ -1188,7 +1188,7 @@ Public Class FrmParent_WorkOrderMain
         If m_frmDetails IsNot Nothing Then
             ' The same tool toggles hold. Removing a hold reloads the order in place, while
             ' putting it on hold saves and closes the form.
-            If DetailForm.WorkOrderClass.CurrentWOStatus = WorkOrderMain.CurrentStatus.Hold Then
+            If DetailForm.WorkOrderClass.CurrentWOStatus = WorkOrderMain.CurrentStatus.OnHold Then
                 If DetailForm.PutOnHold() Then LoadWorkOrder()
             Else
                 If DetailForm.PutOnHold() Then SaveAll(True)
@@ -1232,7 +1232,7 @@ Public Class FrmParent_WorkOrderMain
         RefreshRibbon_Components(p_switchType)
 
         Select Case p_statusCode
-            Case WorkOrderMain.CurrentStatus.Hold
+            Case WorkOrderMain.CurrentStatus.OnHold
                 m_NewToolBar.Tools.Item(CustomKeys.PutOnHold).SharedProps.Caption = "Remove From Hold"
                 m_NewToolBar.Tools.Item(CustomKeys.PutOnHold).SharedProps.Enabled = True
                 m_NewToolBar.Tools.Item(CustomKeys.CancelOrder).SharedProps.Enabled = False
@@ -1274,7 +1274,7 @@ Public Class FrmParent_WorkOrderMain
             ' With no switch type both set device menus are enabled. With a type only the
             ' matching one is enabled, and the other keeps whatever state it had.
             If p_switchType.HasValue Then
-                If p_switchType.Value = DTO.Table.Switch.SwitchType.EWSDSwitch Then
+                If p_switchType.Value = DTO.Table.Switch.SwitchType.EWSD Then
                     m_NewToolBar.Tools.Item(CustomKeys.SetDeviceEWSD).SharedProps.Enabled = True
                 Else
                     m_NewToolBar.Tools.Item(CustomKeys.SetDevice).SharedProps.Enabled = True
@@ -1339,7 +1339,7 @@ Public Class FrmParent_WorkOrderMain
         ' manager, so only the set device menu for the given switch type is shown.
         ribbonGroup.Tools.Clear()
 
-        If p_switchType = DTO.Table.Switch.SwitchType.EWSDSwitch Then
+        If p_switchType = DTO.Table.Switch.SwitchType.EWSD Then
             ribbonGroup.Tools.AddTool(CustomKeys.SetDeviceEWSD).InstanceProps.PreferredSizeOnRibbon = Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large
         Else
             ribbonGroup.Tools.AddTool(CustomKeys.SetDevice).InstanceProps.PreferredSizeOnRibbon = Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large
@@ -1474,7 +1474,7 @@ Public Class FrmParent_WorkOrderMain
         Dim comment As String = String.Empty
         If DetailForm.WorkOrderClass IsNot Nothing Then
             Select Case DetailForm.WorkOrderClass.CurrentWOStatus
-                Case WorkOrderMain.CurrentStatus.Hold, WorkOrderMain.CurrentStatus.Cancelled
+                Case WorkOrderMain.CurrentStatus.OnHold, WorkOrderMain.CurrentStatus.Cancelled
                     comment = DetailForm.WorkOrderClass.ExtraHoldCancelledInfo
                     ' Keeps only the text after the last carriage return. Mid starts at p + 2,
                     ' so it also skips the character right after the Cr. For "Held" & vbCr &
@@ -1526,37 +1526,37 @@ Public Class FrmParent_WorkOrderMain
             ' column, or the indexer throws. General and Subscribers leave ComponentName
             ' empty. Any other type leaves ComponentString empty.
             Select Case _type
-                Case woDataComponents.componentType.SetDevices
+                Case woDataComponents.componentType.Set_Device
                     ComponentString = "SetDevices"
                     ComponentName = DT.Rows(0)(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SetDeviceKey.ToString).ToString
-                Case woDataComponents.componentType.Circuits
+                Case woDataComponents.componentType.Circuit
                     ComponentString = "Circuits"
                     ComponentName = DT.Rows(0)(Circuit.Fields.CircuitNumber.ToString).ToString
-                Case woDataComponents.componentType.CellPhones
+                Case woDataComponents.componentType.Cell_Phone
                     ComponentString = "CellPhones"
                     ComponentName = DT.Rows(0)(CellPhoneMain.Fields.CellPhoneKey.ToString).ToString
-                Case woDataComponents.componentType.CiscoSets
+                Case woDataComponents.componentType.CiscoSet
                     ComponentString = "CiscoSets"
-                    ComponentName = DT.Rows(0)(CiscoDirectory.Fields.PhoneName.ToString).ToString
-                Case woDataComponents.componentType.AS5300Sets
+                    ComponentName = DT.Rows(0)(CiscoDirectory.Fields.Directory_Number.ToString).ToString
+                Case woDataComponents.componentType.AS5300Set
                     ComponentString = "AS5300Sets"
-                    ComponentName = DT.Rows(0)(AS5300Phone.Fields.PhoneName.ToString).ToString
+                    ComponentName = DT.Rows(0)(AS5300Phone.Fields.User_Directory_Number.ToString).ToString
                 Case woDataComponents.componentType.General
                     ComponentString = "General"
-                Case woDataComponents.componentType.Subscribers
+                Case woDataComponents.componentType.Subscriber
                     ComponentString = "Subscribers"
-                Case woDataComponents.componentType.LandRadios
+                Case woDataComponents.componentType.Land_Radio
                     ComponentString = "LandRadios"
-                    ComponentName = DT.Rows(0)(LandRadio.Fields.LandRadioKey.ToString).ToString
+                    ComponentName = DT.Rows(0)(LandRadio.Fields.Radio_Serial_Number.ToString).ToString
                 Case woDataComponents.componentType.Hardware
                     ComponentString = "Hardware"
                     ComponentName = DT.Rows(0)(Hardware.Fields.HardwareKey.ToString).ToString
-                Case woDataComponents.componentType.StandardSetDevice
+                Case woDataComponents.componentType.Standard_Set_Device
                     ComponentString = "StandardSetDevice"
                     ComponentName = DT.Rows(0)(StandardSetDevice.Fields.StandardSetDeviceKey.ToString).ToString
-                Case woDataComponents.componentType.BulkImportProject
+                Case woDataComponents.componentType.Bulk_Import_Project
                     ComponentString = "BulkImportProject"
-                    ComponentName = DT.Rows(0)(BulkImportProject.Fields.BulkImportProjectNumber.ToString).ToString
+                    ComponentName = DT.Rows(0)(BulkImportProject.Fields.Import_Project_Identifier.ToString).ToString
                 Case Else
                     ComponentString = String.Empty
             End Select

@@ -26,6 +26,9 @@ Public Class FrmSegmentDetails
 #Region "Init"
     Private m_WorkOrderInfo As Unique.CAIRS.Common.WorkOrderInfo
 
+    ''' <summary>The site of the segment's circuit (set by its window); the connectivity of a new assignment starts on it.</summary>
+    Public Property ParentSiteGUID As Guid
+
     Public Sub New(ByVal deleteFunction As DeleteRecordDelegate, ByVal p_WorkOrderInfo As Unique.CAIRS.Common.WorkOrderInfo)
         MyBase.New(New Unique.CAIRS.Common.Actions.Segment, deleteFunction, False)
         Me.InitializeComponent()
@@ -91,7 +94,7 @@ Public Class FrmSegmentDetails
         ' added to the list.
         If CalledNumberInfo.BilledAssignmentGUID = Guid.Empty Then Exit Sub
 
-        CalledNumberInfo.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.AssignmentType
+        CalledNumberInfo.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.Circuit_Segment
         CalledNumberInfo.IsPrimaryListing = True
         e.LstNumbersToLoad.Add(CalledNumberInfo)
 
@@ -143,7 +146,7 @@ Public Class FrmSegmentDetails
         ' ParentEditForm must already be set before this runs.
         cntFacilitiesConnectivity.amcDetails.WorkOrderAttached = ParentEditForm.WorkOrderAttached
         cntFacilitiesConnectivity.amcDetails.WorkOrderInfo = ParentEditForm.WorkOrderInfo
-        cntFacilitiesConnectivity.LoadByRecordGuidAsync(GuidFieldValue, Unique.CAIRS.Common.Schema.Assignment.Fields.Site, Nothing, Nothing)
+        cntFacilitiesConnectivity.LoadByRecordGuidAsync(GuidFieldValue, Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID, Nothing, Nothing)
     End Sub
     Private Sub cntFacilitiesConnectivity_LoadFacilitiesCompleted(ByVal sender As Object, ByVal e As AfterFacilitiesLoadedEventArgs) Handles cntFacilitiesConnectivity.LoadFacilitiesCompleted
         If Not e.InitialLoad Then

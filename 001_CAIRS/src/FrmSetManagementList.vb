@@ -419,7 +419,7 @@ Public Class FrmSetManagementList
         result.AddActionItemKey(New ConfiguredSetsSwitchHunt, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
         result.AddActionItemKey(New ActiveSwitchFeatures, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
         result.AddActionItemKey(New ConfiguredSetFeatures, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
-        result.AddActionItemKey(New ConfiguredSets, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
+        result.AddActionItemKey(New Unique.CAIRS.Common.Actions.ConfiguredSets, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
 
         result.AddActionItemKey(New ConfiguredSetsLocation, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
         result.AddActionItemKey(New ConfiguredSetsSwitch, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
@@ -628,7 +628,7 @@ Public Class FrmSetManagementList
             Select Case configType
                 ' Multi-line hunt sets and shared lines share one management action. Only the
                 ' default branch passes the base-set-view flag.
-                Case Schema.SetManagementDerived.ConfigurationType.MultiLineHuntSet, Schema.SetManagementDerived.ConfigurationType.SharedLine
+                Case Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary, Schema.SetManagementDerived.ConfigurationType.MultiLineHuntMember
                     newForm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New MultilineHuntGroupManagment), switchGuid, switchType, configType, False)
                 Case Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup
                     newForm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New SpeedDialGroupManagement), switchGuid, switchType, configType, False)
@@ -707,7 +707,7 @@ Public Class FrmSetManagementList
             ' Suspended Numbers rows carry the set GUID in the directory-number column, not the
             ' SetMainGUID column.
             If CurrentView = ConfiguredSetListViews.SuspendedNumbers Then
-                Return GuidHelper.ObjectToGuid(TryGetDataForField(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.ASW_SetMainGUID.ToString))
+                Return GuidHelper.ObjectToGuid(TryGetDataForField(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.SetGUID.ToString))
             Else
                 Return GuidHelper.ObjectToGuid(TryGetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.SetMainGUID, False)))
             End If

@@ -271,7 +271,7 @@ Public Class FrmStandardSetMain
         Else
             ' recGuid is set on the parameters only when rows were found, since a blank form has
             ' no parameters to carry it.
-            Params = New FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AcdId2)
+            Params = New FrmParent_WorkOrderMain.BuildWoFromOutside(dt, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Standard_Set_Device)
             Params.recGuid = m_detailRecordGUID
         End If
 

@@ -84,14 +84,14 @@ Public Class FrmSwitchScriptDialog
             Dim inProcess As Boolean = False
 
             Dim switchRefresherDerived As New SwitchRefreshDerived
-            If ds.Tables(switchRefresherDerived.TableName).Rows.Count > 0 Then
+            If ds.Tables(switchRefresherDerived.TableOrViewName).Rows.Count > 0 Then
                 ' A null InProcess counts as not in process.
-                If Not ds.Tables(switchRefresherDerived.TableName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.InProcess)) Is DBNull.Value Then
-                    inProcess = CBool(ds.Tables(switchRefresherDerived.TableName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.InProcess)))
+                If Not ds.Tables(switchRefresherDerived.TableOrViewName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.In_Process)) Is DBNull.Value Then
+                    inProcess = CBool(ds.Tables(switchRefresherDerived.TableOrViewName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.In_Process)))
                 End If
 
-                If Not ds.Tables(switchRefresherDerived.TableName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.Last_Check_Time)) Is DBNull.Value Then
-                    Dim lastcheckTime As Date = CDate(ds.Tables(switchRefresherDerived.TableName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.Last_Check_Time)))
+                If Not ds.Tables(switchRefresherDerived.TableOrViewName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.Last_Process_Check_Time)) Is DBNull.Value Then
+                    Dim lastcheckTime As Date = CDate(ds.Tables(switchRefresherDerived.TableOrViewName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.Last_Process_Check_Time)))
 
                     ' DateDiff counts minute boundaries crossed. More than 5 means the monitor is
                     ' treated as stale, and so is a null check time or an empty table.
@@ -100,7 +100,7 @@ Public Class FrmSwitchScriptDialog
                         lblStatus.ForeColor = Color.Red
                     Else
                         If inProcess Then
-                            lblStatus.Text = String.Format(statusTextFormat, inProcess, lastcheckTime.ToString("MM/dd/yyyy hh:mm"), ds.Tables(switchRefresherDerived.TableName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.Wopr_Display_Override)) & ", ")
+                            lblStatus.Text = String.Format(statusTextFormat, inProcess, lastcheckTime.ToString("MM/dd/yyyy hh:mm"), ds.Tables(switchRefresherDerived.TableOrViewName).Rows(0)(switchRefresherDerived.Fn(SwitchRefreshDerived.Fields.Process_Script_Name)) & ", ")
                         Else
                             lblStatus.Text = String.Format(statusTextFormat, inProcess, lastcheckTime.ToString("MM/dd/yyyy hh:mm"), String.Empty)
                         End If
@@ -152,6 +152,30 @@ Public Class FrmSwitchScriptDialog
     Private m_woGuid As Guid
     Private m_setGuid As Guid
     Private m_isRunUnattended As Boolean = False
+    Private m_fromViewScriptText As Boolean
+    Private m_fromEnvironment As Boolean
+    Private m_liteMode As Boolean
+
+    ''' <summary>The dialog was opened from a set's View Script Text.</summary>
+    Public ReadOnly Property FromViewScriptText As Boolean
+        Get
+            Return m_fromViewScriptText
+        End Get
+    End Property
+
+    ''' <summary>The dialog was opened from the switch environment.</summary>
+    Public ReadOnly Property FromEnvironment As Boolean
+        Get
+            Return m_fromEnvironment
+        End Get
+    End Property
+
+    ''' <summary>The dialog offers only Continue, Skip and Cancel.</summary>
+    Public ReadOnly Property LiteMode As Boolean
+        Get
+            Return m_liteMode
+        End Get
+    End Property
 
 #End Region
 
@@ -163,7 +187,10 @@ Public Class FrmSwitchScriptDialog
     ''' <param name="switchGuid"></param>
     ''' <param name="workOrderGuid"></param>
     ''' <param name="enableRunUnattended"></param>
-    Public Sub New(ByVal dsScriptsToSend As DataSet, ByVal switchGuid As Guid, ByVal workOrderGuid As Guid, ByVal setGuid As Guid, Optional ByVal enableRunUnattended As Boolean = False, Optional ByVal hideContinueBtn As Boolean = False, Optional ByVal hideSkipBtn As Boolean = False)
+    ''' <param name="fromViewScriptText">Opened from a set's View Script Text: the caption says so (FromViewScriptText).</param>
+    ''' <param name="fromEnvironment">Opened from the switch environment: the caption says so (FromEnvironment).</param>
+    ''' <param name="liteMode">Only Continue, Skip and Cancel: Run Unattended and Web Request are not offered (LiteMode).</param>
+    Public Sub New(ByVal dsScriptsToSend As DataSet, ByVal switchGuid As Guid, ByVal workOrderGuid As Guid, ByVal setGuid As Guid, Optional ByVal enableRunUnattended As Boolean = False, Optional ByVal hideContinueBtn As Boolean = False, Optional ByVal hideSkipBtn As Boolean = False, Optional ByVal fromViewScriptText As Boolean = False, Optional ByVal fromEnvironment As Boolean = False, Optional ByVal liteMode As Boolean = False)
         MyBase.New()
 
         'This call is required by the Win Form Designer.
@@ -188,6 +215,16 @@ Public Class FrmSwitchScriptDialog
         btnRunUnattended.Visible = enableRunUnattended
         btnContinue.Enabled = Not hideContinueBtn
         btnSkip.Enabled = Not hideSkipBtn
+
+        m_fromViewScriptText = fromViewScriptText
+        m_fromEnvironment = fromEnvironment
+        m_liteMode = liteMode
+        If fromViewScriptText Then Me.Text &= " - View Script Text"
+        If fromEnvironment Then Me.Text &= " - Environment"
+        If liteMode Then
+            btnRunUnattended.Visible = False
+            btnWebRequest.Visible = False
+        End If
 
 
         Me.Timer1.Enabled = True

@@ -214,12 +214,12 @@ Public Class FrmVendorInvoiceMain
 
         ' Only the first file is checked for NoFile here; a NoFile status on a later file fails
         ' the loop below with the not-completed message instead.
-        If List.Count = 0 OrElse List(0).Status = Global.Unique.DTO.Table.VendorInvoiceImportFile.StatusEnum.NoFile Then
+        If List.Count = 0 OrElse List(0).Status = Global.Unique.DTO.Table.VendorInvoiceImportFile.Status.NoFile Then
             Throw New InformationMessageException("No files have been imported. Please import one or more files.")
         End If
 
         For Each currentDTO As Global.Unique.DTO.Table.VendorInvoiceImportFile.DTOBasic In List
-            If currentDTO.Status <> Global.Unique.DTO.Table.VendorInvoiceImportFile.StatusEnum.Complete Then
+            If currentDTO.Status <> Global.Unique.DTO.Table.VendorInvoiceImportFile.Status.Completed Then
                 Throw New InformationMessageException("One or more file(s) to be imported have not completed. Complete import file processes before running a bill.")
             End If
         Next

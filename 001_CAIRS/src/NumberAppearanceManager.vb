@@ -16,7 +16,7 @@ Public Class NumberAppearanceManager
     ''' </summary>
     Public Shared ReadOnly SingleAppearance As String = Unique.CAIRS.Common.Schema.DirectoryLine.AppearanceType.None.ToString().Replace("_", " ")
     Public Shared ReadOnly PrimaryAppearance As String = Unique.CAIRS.Common.Schema.DirectoryLine.AppearanceType.Primary.ToString().Replace("_", " ")
-    Public Shared ReadOnly SecondaryAppearance As String = Unique.CAIRS.Common.Schema.DirectoryLine.AppearanceType.Secondary.ToString().Replace("_", " ")
+    Public Shared ReadOnly SecondaryAppearance As String = Unique.CAIRS.Common.Schema.DirectoryLine.AppearanceType.Secondary_Appearance.ToString().Replace("_", " ")
 
     ''' <summary>
     ''' From here on, every number change and primary button delete on confSet runs through this

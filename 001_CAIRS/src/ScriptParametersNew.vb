@@ -206,7 +206,7 @@ Public Class ScriptParametersNew
     Private Function GetValue(ByVal columnName As String, ByVal btnNumber As Int32,
                               ByVal btnType As SetTypeButton.ButtonType) As String
 
-        If btnNumber = _confSet.PrimaryKey AndAlso btnType = SetTypeButton.ButtonType.Location AndAlso _
+        If btnNumber = _confSet.PrimaryKey AndAlso btnType = SetTypeButton.ButtonType.Standard AndAlso _
         _confSet.ConfSetDeviceSchema.ViewFields.Contains(columnName) AndAlso _
         _confSet.ConfSetDeviceSchema.ViewFields(columnName).TableName = "SetMain" Then
             Dim field As Unique.Utilities.DBField = _confSet.ConfSetDeviceSchema.ViewFields(columnName)

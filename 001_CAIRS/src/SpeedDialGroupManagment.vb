@@ -181,10 +181,10 @@ Public Class SpeedDialGroupManagment
         g = Guid.NewGuid()
         dr = Members.Tables(SpdMemSchema.TableName).NewRow
         dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.Guid, False)) = g
-        dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.GroupFK, False)) = Group.Tables(SpdGrpSchema.TableName).Rows(0).Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.Guid, False))
+        dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.SpeedDialGroupGUID, False)) = Group.Tables(SpdGrpSchema.TableName).Rows(0).Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.Guid, False))
         ' Example: live positions 1, 2 and 4 give 5. An empty table gives 1.
-        dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.ExtenPosition, False)) = GetHighestPosition() + 1
-        dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.ExtenNumber, False)) = String.Empty
+        dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.Position, False)) = GetHighestPosition() + 1
+        dr.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.Number, False)) = String.Empty
 
         ' The row is attached only after all fields are set, so ColumnChanged ignores those
         ' assignments.
@@ -193,7 +193,7 @@ Public Class SpeedDialGroupManagment
         Dim memRequestGuid = Guid.NewGuid()
         _memRequest.Add(memRequestGuid, g)
 
-        confSet.ScriptParameters.AddScriptToCollection(SpeedDialGroupMember.TblName, Unique.CAIRS.Common.Schema.SwitchScriptTableAssoc.DataRowState.ScriptAdd, confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Guid, DataRowVersion.Current), 0, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, SpeedDialGroupMember.TblName, SpeedDialGroupMember.Fields.ExtenNumber.ToString, Nothing, True, memRequestGuid)
+        confSet.ScriptParameters.AddScriptToCollection(SpeedDialGroupMember.TblName, Unique.CAIRS.Common.Schema.SwitchScriptTableAssoc.DataRowState.ScriptAdd, confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Guid, DataRowVersion.Current), 0, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, SpeedDialGroupMember.TblName, SpeedDialGroupMember.Fields.Number.ToString, Nothing, True, memRequestGuid)
 
         Return g
     End Function
@@ -205,7 +205,7 @@ Public Class SpeedDialGroupManagment
         Dim memRequestGuid = Guid.NewGuid()
         _memRequest.Add(memRequestGuid, memGuid)
 
-        confSet.ScriptParameters.AddScriptToCollection(SpeedDialGroupMember.TblName, Unique.CAIRS.Common.Schema.SwitchScriptTableAssoc.DataRowState.ScriptDelete, confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Guid, DataRowVersion.Current), 0, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, SpeedDialGroupMember.TblName, SpeedDialGroupMember.Fields.ExtenNumber.ToString, Nothing, True, memRequestGuid)
+        confSet.ScriptParameters.AddScriptToCollection(SpeedDialGroupMember.TblName, Unique.CAIRS.Common.Schema.SwitchScriptTableAssoc.DataRowState.ScriptDelete, confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.Guid, DataRowVersion.Current), 0, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, SpeedDialGroupMember.TblName, SpeedDialGroupMember.Fields.Number.ToString, Nothing, True, memRequestGuid)
 
         ' Already deleted rows are skipped. First throws if no live row has this guid.
         drs = Members.Tables(SpdMemSchema.TableName).Select().Where(Function(m) m.RowState <> DataRowState.Deleted AndAlso CType(m.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.Guid, False)), Guid) = memGuid)
@@ -220,7 +220,7 @@ Public Class SpeedDialGroupManagment
             Return 0
         End If
 
-        Return Members.Tables(SpdMemSchema.TableName).Select().Max(Function(m) CInt(m.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.ExtenPosition, False))))
+        Return Members.Tables(SpdMemSchema.TableName).Select().Max(Function(m) CInt(m.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.Position, False))))
     End Function
 
     Public Sub Load()

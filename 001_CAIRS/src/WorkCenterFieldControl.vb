@@ -301,7 +301,7 @@ Public Class WorkCenterFieldControl
             Return ""
         End If
         ' The work order is taken from the first field row only.
-        Dim WorkOrderGUID As Guid = tblFields.Rows(0)(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.WorkOrderGUID.ToString)
+        Dim WorkOrderGUID As Guid = tblFields.Rows(0)(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.OrderGUID.ToString)
 
         Dim dtDependentComponents As DataTable = LoadManager.GetRelatedRecords(WorkOrderGUID)
 
@@ -323,15 +323,15 @@ Public Class WorkCenterFieldControl
             Case "Circuit", "Circuit*"
                 compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Circuit
             Case "SetDevice", "SetDevice*", "Set Device", "Set Device*"
-                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.SetDevice
+                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Set_Device
             Case "CellPhone", "CellPhone*", "Cell Phone", "Cell Phone*"
-                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.CellPhone
+                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Cell_Phone
             Case "AuthCode", "AuthCode*", "Auth Code", "Auth Code*"
-                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AuthCode
+                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Auth_Code
             Case "General", "General*"
                 compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.General
             Case "LandRadio", "Land Radio", "LandRadio*", "Land Radio*"
-                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.LandRadio
+                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Land_Radio
             Case "AS5300Set", "AS5300Set*"
                 compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.AS5300Set
             Case "CiscoSet", "CiscoSet*"
@@ -339,9 +339,9 @@ Public Class WorkCenterFieldControl
             Case "Hardware", "Hardware*"
                 compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Hardware
             Case "StandardSetDevice", "StandardSetDevice*", "Standard Set Device", "Standard Set Device*"
-                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.StandardSetDevice
+                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Standard_Set_Device
             Case "BulkImportProject", "BulkImportProject*", "Bulk Import Project", "Bulk Import Project*"
-                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.BulkImportProjects
+                compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Bulk_Import_Project
         End Select
         For Each dr As DataRow In dtDependentComponents.Rows
             Dim tmpComponentType As Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType = CType(dr(relatedRecordEnum.Fn(Unique.CAIRS.Common.Schema.WorkOrderRelatedRecords.Fields.ChildRecordTypeFK, False)), Byte)

@@ -139,7 +139,7 @@ Public Class clsWorkOrder
 
             Dim act As DataTable = m_DataSet.Tables(wov.TableName)
             If act.Rows.Count > 0 Then
-                ExtraHoldCancelledInfo = act.Rows(0)(wov.Fn(WorkOrderActivity.Fields.OtherInfo, False))
+                ExtraHoldCancelledInfo = act.Rows(0)(wov.Fn(WorkOrderActivity.Fields.Activity_Note, False))
             Else
                 ExtraHoldCancelledInfo = String.Empty
             End If
@@ -282,28 +282,28 @@ Public Class clsWorkOrder
             For Each wow As DataRow In m_DataSet.Tables(wo.TableName).Rows
                 ' The GUIDs are matched through their string forms, so every matching row is
                 ' updated, not only the first.
-                If wow(wo.Fn(WorkOrderField.Fields.WorkOrderFieldGUID, False)).ToString = msguid.ToString Then
-                    If Len(row(wo.Fn(WorkOrderField.Fields.Comment, False)).ToString) > 80 Then
+                If wow(wo.Fn(WorkOrderField.Fields.GUID, False)).ToString = msguid.ToString Then
+                    If Len(row(wo.Fn(WorkOrderField.Fields.Value, False)).ToString) > 80 Then
 
-                        wow(wo.Fn(WorkOrderField.Fields.TextComment, False)) = row(wo.Fn(WorkOrderField.Fields.Comment, False))
-                        wow(wo.Fn(WorkOrderField.Fields.Comment, False)) = Nothing
+                        wow(wo.Fn(WorkOrderField.Fields.ExtendedValue, False)) = row(wo.Fn(WorkOrderField.Fields.Value, False))
+                        wow(wo.Fn(WorkOrderField.Fields.Value, False)) = Nothing
                     Else
 
-                        wow(wo.Fn(WorkOrderField.Fields.Comment, False)) = row(wo.Fn(WorkOrderField.Fields.Comment, False))
-                        wow(wo.Fn(WorkOrderField.Fields.TextComment, False)) = Nothing
+                        wow(wo.Fn(WorkOrderField.Fields.Value, False)) = row(wo.Fn(WorkOrderField.Fields.Value, False))
+                        wow(wo.Fn(WorkOrderField.Fields.ExtendedValue, False)) = Nothing
                     End If
                 End If
             Next
             Dim wod As New WorkOrderDataField
             For Each row2 As DataRow In m_DataSet.Tables(wod.ViewName).Rows
-                If row2(wod.Fn(WorkOrderDataField.Fields.WorkOrderFieldGUID)).ToString = msguid.ToString Then
-                    If Len(row(wo.Fn(WorkOrderField.Fields.Comment, False)).ToString) > 80 Then
-                        row2(wo.Fn(WorkOrderField.Fields.TextComment, False)) = row(wo.Fn(WorkOrderField.Fields.Comment, False))
-                        row2(wo.Fn(WorkOrderField.Fields.Comment, False)) = Nothing
+                If row2(wod.Fn(WorkOrderDataField.Fields.GUID)).ToString = msguid.ToString Then
+                    If Len(row(wo.Fn(WorkOrderField.Fields.Value, False)).ToString) > 80 Then
+                        row2(wo.Fn(WorkOrderField.Fields.ExtendedValue, False)) = row(wo.Fn(WorkOrderField.Fields.Value, False))
+                        row2(wo.Fn(WorkOrderField.Fields.Value, False)) = Nothing
 
                     Else
-                        row2(wo.Fn(WorkOrderField.Fields.Comment, False)) = row(wo.Fn(WorkOrderField.Fields.Comment, False))
-                        row2(wo.Fn(WorkOrderField.Fields.TextComment, False)) = Nothing
+                        row2(wo.Fn(WorkOrderField.Fields.Value, False)) = row(wo.Fn(WorkOrderField.Fields.Value, False))
+                        row2(wo.Fn(WorkOrderField.Fields.ExtendedValue, False)) = Nothing
                     End If
                 End If
             Next
@@ -575,14 +575,14 @@ Public Class clsWorkOrder
 
         For Each row As DataRow In m_ActiveWorkCenter.DataElements.Rows
             If Not CBool(row(View.WorkOrderDataField.Fields.IsComplete.ToString)) Then
-                If Not CBool(row(View.WorkOrderDataField.Fields.IsAcceptIncomplete.ToString)) Then
-                    If row(WorkOrderField.Fields.TextComment.ToString) Is DBNull.Value Then
+                If Not CBool(row(View.WorkOrderDataField.Fields.IsOptional.ToString)) Then
+                    If row(WorkOrderField.Fields.ExtendedValue.ToString) Is DBNull.Value Then
                         elementList.Add(row("Name").ToString().Replace("*", ""))
                     End If
                 Else
                     ' Elements that accept incomplete data still count as missing while their
                     ' text is empty or exactly "Configured (0)".
-                    Select Case row(View.WorkOrderDataField.Fields.DentalInfoMultiText.ToString).ToString
+                    Select Case row(View.WorkOrderDataField.Fields.Value.ToString).ToString
                         Case "Configured (0)", ""
                             elementList.Add(row("Name").ToString().Replace("*", ""))
                     End Select
@@ -719,30 +719,30 @@ Public Class clsWorkOrder
     Private Sub LoadWorkCenterDataTable(WorkCenter As clsWorkCenter)
         Dim DataTable As DataTable = m_DataSet.Tables("WorkOrderDataField".ToString)
         Dim WorkCenterDatatable As New DataTable()
-        WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.WorkOrderFieldGUID.ToString, GetType(Guid))
+        WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.GUID.ToString, GetType(Guid))
         WorkCenterDatatable.Columns.Add("Name", GetType(String))
-        WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.DentalInfoMultiText.ToString, GetType(String))
+        WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.Value.ToString, GetType(String))
         ' Adding a value longer than 450 characters to this column throws ArgumentException.
-        WorkCenterDatatable.Columns(View.WorkOrderDataField.Fields.DentalInfoMultiText.ToString).MaxLength = 450
+        WorkCenterDatatable.Columns(View.WorkOrderDataField.Fields.Value.ToString).MaxLength = 450
         WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.IsSectionHeader.ToString, GetType(String))
         WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.IsComplete.ToString, GetType(Boolean))
-        WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.IsAcceptIncomplete.ToString, GetType(Boolean))
+        WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.IsOptional.ToString, GetType(Boolean))
         WorkCenterDatatable.Columns.Add(View.WorkOrderDataField.Fields.LayerNumber.ToString, GetType(Integer))
         WorkCenterDatatable.TableName = "WorkCenterData"
 
         For Each row As DataRow In DataTable.Rows
             If row(2) = WorkCenter.ControlKeyGUID Then
                 Dim wcRow As DataRow = WorkCenterDatatable.NewRow()
-                wcRow(View.WorkOrderDataField.Fields.WorkOrderFieldGUID.ToString) = row(View.WorkOrderDataField.Fields.WorkOrderFieldGUID.ToString)
-                wcRow("Name") = row(View.WorkOrderDataField.Fields.FieldName.ToString)
-                If Not IsDBNull(row(View.WorkOrderDataField.Fields.TextComment.ToString)) Then
-                    wcRow(View.WorkOrderDataField.Fields.DentalInfoMultiText.ToString) = row(View.WorkOrderDataField.Fields.TextComment.ToString)
+                wcRow(View.WorkOrderDataField.Fields.GUID.ToString) = row(View.WorkOrderDataField.Fields.GUID.ToString)
+                wcRow("Name") = row(View.WorkOrderDataField.Fields.DisplayName.ToString)
+                If Not IsDBNull(row(View.WorkOrderDataField.Fields.ExtendedValue.ToString)) Then
+                    wcRow(View.WorkOrderDataField.Fields.Value.ToString) = row(View.WorkOrderDataField.Fields.ExtendedValue.ToString)
                 Else
-                    wcRow(View.WorkOrderDataField.Fields.DentalInfoMultiText.ToString) = row(View.WorkOrderDataField.Fields.DentalInfoMultiText.ToString)
+                    wcRow(View.WorkOrderDataField.Fields.Value.ToString) = row(View.WorkOrderDataField.Fields.Value.ToString)
                 End If
                 wcRow(View.WorkOrderDataField.Fields.IsSectionHeader.ToString) = row(View.WorkOrderDataField.Fields.IsSectionHeader.ToString)
                 wcRow(View.WorkOrderDataField.Fields.IsComplete.ToString) = row(View.WorkOrderDataField.Fields.IsComplete.ToString)
-                wcRow(View.WorkOrderDataField.Fields.IsAcceptIncomplete.ToString) = row(View.WorkOrderDataField.Fields.IsAcceptIncomplete.ToString)
+                wcRow(View.WorkOrderDataField.Fields.IsOptional.ToString) = row(View.WorkOrderDataField.Fields.IsOptional.ToString)
                 wcRow(View.WorkOrderDataField.Fields.LayerNumber.ToString) = row(View.WorkOrderDataField.Fields.LayerNumber.ToString)
                 WorkCenterDatatable.Rows.Add(wcRow)
             End If
@@ -755,11 +755,11 @@ Public Class clsWorkOrder
     Private Sub setDisplayName(ByRef dTable As DataTable)
         Dim wdf As New View.WorkOrderDataField
         For Each row As DataRow In dTable.Rows
-            If Not (row(wdf.Fn(View.WorkOrderDataField.Fields.TextComment)) Is Nothing) Then
-                If Len(row(wdf.Fn(View.WorkOrderDataField.Fields.TextComment)).ToString) = 0 Then
-                    row(wdf.Fn(View.WorkOrderDataField.Fields.TextComment)) = row(wdf.Fn(View.WorkOrderDataField.Fields.FieldName))
+            If Not (row(wdf.Fn(View.WorkOrderDataField.Fields.ExtendedValue)) Is Nothing) Then
+                If Len(row(wdf.Fn(View.WorkOrderDataField.Fields.ExtendedValue)).ToString) = 0 Then
+                    row(wdf.Fn(View.WorkOrderDataField.Fields.ExtendedValue)) = row(wdf.Fn(View.WorkOrderDataField.Fields.DisplayName))
                 End If
-                row(wdf.Fn(View.WorkOrderDataField.Fields.TextComment)) = CleanName(row(wdf.Fn(View.WorkOrderDataField.Fields.TextComment)).ToString)
+                row(wdf.Fn(View.WorkOrderDataField.Fields.ExtendedValue)) = CleanName(row(wdf.Fn(View.WorkOrderDataField.Fields.ExtendedValue)).ToString)
             End If
         Next
 
@@ -889,7 +889,7 @@ Public Class clsWorkOrder
         Dim workOrderTable As DataTable = m_DataSet.Tables(wov.ViewName)
         '--- We need to set this in the set Property, and in this call, because the CloseDate set changes its value if the Year = 9999
         SetWorkOrderStatus(woGUID, woStatus)
-        If workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.WorkOrderGUID)).ToString = woGUID.ToString Then
+        If workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.GUID)).ToString = woGUID.ToString Then
             workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Current_Status)) = cs
             workOrderTable.Rows(0)(wov.Fn(View.WorkOrderStatic.Fields.Close_Date)) = Now
         End If

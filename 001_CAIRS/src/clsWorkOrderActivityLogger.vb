@@ -55,25 +55,25 @@ Public Class clsWorkOrderActivityLogger
         Dim tbl As DataTable = ds.Tables(0)
         Dim dr As DataRow = tbl.NewRow
 
-        dr(wfa.Fn(WorkOrderActivity.Fields.WorkOrderActivityGUID)) = Guid.NewGuid
-        dr(wfa.Fn(WorkOrderActivity.Fields.UniqueCreateDate)) = Now
-        dr(wfa.Fn(WorkOrderActivity.Fields.SourceCodeEnum)) = m_SrcCode
+        dr(wfa.Fn(WorkOrderActivity.Fields.GUID)) = Guid.NewGuid
+        dr(wfa.Fn(WorkOrderActivity.Fields.Activity_Date)) = Now
+        dr(wfa.Fn(WorkOrderActivity.Fields.SrcCode)) = m_SrcCode
         dr(wfa.Fn(WorkOrderActivity.Fields.OrderGUID)) = m_WorkOrderGUID
 
         ' The creator is always the logged-in user, never a caller-supplied value.
-        dr(wfa.Fn(WorkOrderActivity.Fields.UniqueCreator)) = ApplicationData.Privileges.UserGUID
+        dr(wfa.Fn(WorkOrderActivity.Fields.UserGUID)) = ApplicationData.Privileges.UserGUID
 
         ' With no work center, the row gets a null work-center key and Draft as its work-center
         ' status.
         If Not m_ActiveWorkCenter Is Nothing Then
-            dr(wfa.Fn(WorkOrderActivity.Fields.WorkCenterInfoGUID)) = m_ActiveWorkCenter.ControlKeyGUID
+            dr(wfa.Fn(WorkOrderActivity.Fields.OrderWorkCenterGUID)) = m_ActiveWorkCenter.ControlKeyGUID
             dr(wfa.Fn(WorkOrderActivity.Fields.Work_Center_Status)) = m_ActiveWorkCenter.WorkCenterStatus
         Else
-            dr(wfa.Fn(WorkOrderActivity.Fields.WorkCenterInfoGUID)) = DBNull.Value
+            dr(wfa.Fn(WorkOrderActivity.Fields.OrderWorkCenterGUID)) = DBNull.Value
             dr(wfa.Fn(WorkOrderActivity.Fields.Work_Center_Status)) = WorkOrderMain.CurrentStatus.Draft
         End If
-        dr(wfa.Fn(WorkOrderActivity.Fields.WorkOrderStatus)) = m_WorkOrderStatus
-        dr(wfa.Fn(WorkOrderActivity.Fields.Action)) = msg
+        dr(wfa.Fn(WorkOrderActivity.Fields.Order_Status)) = m_WorkOrderStatus
+        dr(wfa.Fn(WorkOrderActivity.Fields.Activity_Note)) = msg
 
         tbl.Rows.Add(dr)
         ' The same ModelState is reused, so the INSERT sees the row added above.

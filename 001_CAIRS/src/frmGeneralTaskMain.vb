@@ -9,7 +9,7 @@ Public Class frmGeneralTaskMain
     ''' GetSettings is Shared because the ribbon settings are built as an argument to MyBase.New,
     ''' before any instance member can be used.
     ''' </summary>
-    Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal displayOption As Long, deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate)
+    Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal displayOption As Long, Optional deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate = Nothing)
         MyBase.New(p_callBack, New Unique.CAIRS.Common.Actions.GeneralTask, GetSettings(displayOption), deleteFunction)
         InitializeComponent()
     End Sub
@@ -90,7 +90,7 @@ Public Class frmGeneralTaskMain
                 Exit Sub
             End If
         Else
-            dataComponents = New FrmParent_WorkOrderMain.BuildWoFromOutside(TransferDataTable, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.GeneralTask)
+            dataComponents = New FrmParent_WorkOrderMain.BuildWoFromOutside(TransferDataTable, Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.General)
             ' Ties the new order back to the task it came from.
             dataComponents.recGuid = m_detailRecordGUID
         End If

@@ -184,11 +184,11 @@ Partial Public Class frm_WorkOrderDetail
         If Not Me.amcCircuit.DisplayTable Is Nothing Then
 
             circuit = New Unique.CAIRS.Common.Schema.Circuit
-            Dim strCircuitGUIDName As String = circuit.sqlCOLNAME_GUID
-            Dim strCircuitNames As String = circuit.sqlCOLNAME_NAME
+            Dim strCircuitGUIDName As String = circuit.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.GUID, False)
+            Dim strCircuitNames As String = circuit.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Name, False)
 
             Dim segmentList As New Unique.CAIRS.Common.Schema.View.SegmentList
-            Dim strSegmentCircuitGUID As String = segmentList.sqlCOLNAME_CIRCUITGUID
+            Dim strSegmentCircuitGUID As String = segmentList.Fn(Unique.CAIRS.Common.Schema.Segment.Fields.CircuitGUID, False)
 
             For Each circuitRow As DataRow In Me.m_dtCircuitList.Rows
 
@@ -223,7 +223,7 @@ Partial Public Class frm_WorkOrderDetail
                     Dim dtImportDetail = dsCircuitSegmentConnectionInfo.Tables("ConnectivityImportDetail")
 
                     'Here I need to load the connectivity import dataset and display it if it has elements.
-                    If Not IsDataTableWithRows(dtConnectivity) AndAlso IsDataTableWithRows(dtImportDetail) Then
+                    If Not ADOMod.IsDataTableWithRows(dtConnectivity) AndAlso ADOMod.IsDataTableWithRows(dtImportDetail) Then
                         lstExport.Add(New DatasetExportObject(dtImportDetail, "Connectivity Import", CoreSettingsManager.GetLocalCurrencySymbol))
                     Else
                         lstExport.Add(New DatasetExportObject(dtConnectivity, "Connectivity", CoreSettingsManager.GetLocalCurrencySymbol))
@@ -244,7 +244,7 @@ Partial Public Class frm_WorkOrderDetail
 
     Private Sub GetExportObjects_AddObjects_AddAS5300Phones(ByVal lstExport As List(Of ExportableBaseObject))
         ' With no AS5300 rows, nothing is added for this section, not even a heading.
-        If Not IsDataTableWithRows(Me.m_dtAS5300List) Then Exit Sub
+        If Not ADOMod.IsDataTableWithRows(Me.m_dtAS5300List) Then Exit Sub
 
         For Each phoneRow As DataRow In Me.m_dtAS5300List.Rows
 
@@ -284,7 +284,7 @@ Partial Public Class frm_WorkOrderDetail
                     ' Same rule as for circuits. The import detail is shown only when the path
                     ' list is empty and the import detail has rows; otherwise the path list is
                     ' shown.
-                    If Not IsDataTableWithRows(dtConnectivityPathList) AndAlso IsDataTableWithRows(dtConnectivityImportDetail) Then
+                    If Not ADOMod.IsDataTableWithRows(dtConnectivityPathList) AndAlso ADOMod.IsDataTableWithRows(dtConnectivityImportDetail) Then
                         objImport.Initialize(ds, dtConnectivityImportDetail)
                         lstExport.Add(New Export.ExportableObject(objImport, "Connectivity Import (" & strNumber & ")"))
                     Else
@@ -305,7 +305,7 @@ Partial Public Class frm_WorkOrderDetail
     Private Sub GetExportObjects_AddObjects_AddCiscoPhones(ByVal lstExport As List(Of ExportableBaseObject))
 
         ' With no Cisco rows, nothing is added for this section.
-        If Not IsDataTableWithRows(Me.m_dtCiscoList) Then Exit Sub
+        If Not ADOMod.IsDataTableWithRows(Me.m_dtCiscoList) Then Exit Sub
 
         Dim state = LoadRelatedRecords_GetDisplaySchema("CiscoSets")
 
@@ -341,7 +341,7 @@ Partial Public Class frm_WorkOrderDetail
 
                     Dim objImport As New AddModifyDisplayControl
 
-                    If Not IsDataTableWithRows(dtConnectivityPathList) AndAlso IsDataTableWithRows(dtConnectivityImportDetail) Then
+                    If Not ADOMod.IsDataTableWithRows(dtConnectivityPathList) AndAlso ADOMod.IsDataTableWithRows(dtConnectivityImportDetail) Then
                         objImport.Initialize(ds, dtConnectivityImportDetail)
                         lstExport.Add(New Export.ExportableObject(objImport, "Connectivity Import (" & strNumber & ")"))
                     Else
@@ -401,7 +401,7 @@ Partial Public Class frm_WorkOrderDetail
                         Dim dsButton As DataSet = GetButtonInfo(GuidHelper.ObjectToGuid(devicerow("GUID".ToString)))
                         ' Column names are rewritten before the columns are looked up by their .Fn
                         ' names below, so those lookups run against the renamed columns.
-                        RemoveUnderscoresFromColumnNames(dsButton)
+                        Unique.CAIRS.Common.Display.Utilities.RemoveUnderscoresFromColumnNames(dsButton)
 
                         Dim dtFmtButt As DataTable = dsButton.Tables(0)
 
@@ -427,7 +427,7 @@ Partial Public Class frm_WorkOrderDetail
                         oConn.Initialize(dsconn, dtConnectivity)
                         lstExport.Add(New Export.ExportableObject(oConn, "Connectivity (" & devicerow("Name or Number").ToString & ")"))
                         Dim objImport As New AddModifyDisplayControl
-                        If Not IsDataTableWithRows(dtConnectivityPathList) AndAlso IsDataTableWithRows(dtConnectivityImportDetail) Then
+                        If Not ADOMod.IsDataTableWithRows(dtConnectivityPathList) AndAlso ADOMod.IsDataTableWithRows(dtConnectivityImportDetail) Then
                             objImport.Initialize(dsconn, dtConnectivityImportDetail)
                             lstExport.Add(New Export.ExportableObject(objImport, "Connectivity Import (" & devicerow("Name or Number").ToString & ")"))
                         Else

@@ -29,7 +29,7 @@ Partial Public Class frm_WorkOrderDetail
 #Region "Varibles"
 	'My Classes
 	Dim WithEvents m_WorkOrderDropdownManager As WorkOrderAMCDropdownManager
-	Private m_WorkOrder As clsWorkOrder
+	Friend m_WorkOrder As clsWorkOrder
 	'My controls
 	Private WithEvents woGrid As Infragistics.Win.UltraWinGrid.UltraGrid
 	'My data
@@ -215,7 +215,7 @@ Partial Public Class frm_WorkOrderDetail
         CtlWorkOrderInfo1.utxWorkFlowSelection.Visible = False
         CtlWorkOrderInfo1.uceWorkFlow.Visible = True
         ' The ribbon is reset to no status and no switch type until an order is loaded.
-        m_parentForm.RefreshRibbon(Schema.WorkOrderMain.CurrentStatus.None, Unique.DTO.Table.Switch.SwitchType.None)
+        m_parentForm.RefreshRibbon(Schema.WorkOrderMain.CurrentStatus.None, Unique.DTO.Table.Switch.SwitchType.Unknown)
         Return bln
     End Function
 
@@ -298,7 +298,7 @@ Partial Public Class frm_WorkOrderDetail
         Dim dtWorks As DataTable = m_dsWorkOrder.Tables(wo.TableName.ToString)
         Dim dtWorksStatic As DataTable = m_dsWorkOrder.Tables(woStatic.ViewName.ToString)
         'set the critical column to be hidden to the user
-        Display.Properties.ColumnHiddenBySystem(dtWorks.Columns(wo.Fn(Schema.WorkOrderMain.Fields.CurrentStatus))) = True
+        Display.Properties.ColumnHiddenBySystem(dtWorks.Columns(wo.Fn(Schema.WorkOrderMain.Fields.Current_Status))) = True
 
         ' These keys are set before Initialize so they are part of the model state it receives.
         p_modelState.HashTable.Item("LoadOnDemand_DisplayKeyForSave") = "WorkOrderAdjustable.List"
@@ -319,9 +319,9 @@ Partial Public Class frm_WorkOrderDetail
         CtlWorkOrderInfo1.utxAltOrderNumber.Enabled = True
         ' A new order starts as Created, with the start date set to now and the current step set
         ' to 0.
-        dtWorksStatic.Rows(0)(woStatic.Fn(Schema.View.WorkOrderStatic.Fields.CurrentStatus)) = Schema.WorkOrderMain.CurrentStatus.Created
-        dtWorksStatic.Rows(0)(woStatic.Fn(Schema.View.WorkOrderStatic.Fields.StartDate)) = Now
-        dtWorksStatic.Rows(0)(woStatic.Fn(Schema.View.WorkOrderStatic.Fields.CurrentStepGUID)) = 0
+        dtWorksStatic.Rows(0)(woStatic.Fn(Schema.View.WorkOrderStatic.Fields.Current_Status)) = Schema.WorkOrderMain.CurrentStatus.Created
+        dtWorksStatic.Rows(0)(woStatic.Fn(Schema.View.WorkOrderStatic.Fields.Open_Date)) = Now
+        dtWorksStatic.Rows(0)(woStatic.Fn(Schema.View.WorkOrderStatic.Fields.Current_Time_Frame)) = 0
 
         SetupWorkOrderHeader(m_dsWorkOrder, m_DaysToComplete)
 
@@ -446,10 +446,10 @@ Partial Public Class frm_WorkOrderDetail
 
         Dim modState As ModelState = New ModelState("Maintenance.GetAutoNumberSetting")
         If m_parentForm.IsTroubleTicket Then
-            modState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.Trouble)
+            modState.HashTable.Add("AutoNumberType", Unique.DTO.Table.AutoNumberSchema.Component.Trouble_Ticket)
             return_value = "TT"
         Else
-            modState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.WorkOrder)
+            modState.HashTable.Add("AutoNumberType", Unique.DTO.Table.AutoNumberSchema.Component.Work_Order)
             return_value = "WO"
         End If
 

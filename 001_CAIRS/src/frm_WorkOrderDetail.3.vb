@@ -48,7 +48,7 @@ Partial Public Class frm_WorkOrderDetail
 
         If dtAmc Is Nothing Then Return False
 
-        Dim org As String = dtAmc.Rows(0)(wom.Fn(WorkOrderMain.Fields.ORGGUID)).ToString
+        Dim org As String = dtAmc.Rows(0)(wom.Fn(WorkOrderMain.Fields.OrganizationGUID)).ToString
         If org = Guid.Empty.ToString Then Return False
 
         Return True
@@ -223,7 +223,7 @@ Partial Public Class frm_WorkOrderDetail
             ' The callback replaces the "DataSet" entry. The new order GUID is read from row 0
             ' of the returned table, and the cast throws if that value is DBNull.
             Dim outDs As DataSet = CType(modelState.HashTable("DataSet"), DataSet)
-            Dim newWorkOrderGuid As Guid = CType(outDs.Tables(0).Rows(0).Item(objWorkOrder.Fn(WorkOrderMain.Fields.WORKORDERGUID)), Guid)
+            Dim newWorkOrderGuid As Guid = CType(outDs.Tables(0).Rows(0).Item(objWorkOrder.Fn(WorkOrderMain.Fields.GUID)), Guid)
 
             CreateWorkOrder_PendingComponents(newWorkOrderGuid)
             m_parentForm.WorkOrderGUID = newWorkOrderGuid
@@ -300,7 +300,7 @@ Partial Public Class frm_WorkOrderDetail
                 Dim outds As DataSet = CType(modelState.HashTable("DataSet"), DataSet)
                 ' The number shown afterwards is the one in the returned DataSet, not the text
                 ' that was typed.
-                m_parentForm.WorkOrderNumber = outds.Tables(0).Rows(0).Item(objWorkOrder.Fn(WorkOrderMain.Fields.WORKORDERNUMBER)).ToString
+                m_parentForm.WorkOrderNumber = outds.Tables(0).Rows(0).Item(objWorkOrder.Fn(WorkOrderMain.Fields.Order_Number)).ToString
                 CtlWorkOrderInfo1.utxWorkOrderNumber.Text = m_parentForm.WorkOrderNumber
             End If
 
@@ -328,14 +328,14 @@ Partial Public Class frm_WorkOrderDetail
 #Region "B. LoadHeaderRecord"
     Private Function UpdateheaderRecord() As Boolean
         Dim dr As DataRow = m_dsWorkOrder.Tables("WorkOrderHeader").Rows(0)
-        dr(WorkOrderMain.Fields.PortalRequest.ToString()) = utxPortalRequest.Text
-        dr(WorkOrderMain.Fields.ShortDescription.ToString()) = utxDescription.Text
-        dr(WorkOrderMain.Fields.WorkOrderNumber.ToString()) = CtlWorkOrderInfo1.utxWorkOrderNumber.Text
+        dr(WorkOrderMain.Fields.Portal_Request.ToString()) = utxPortalRequest.Text
+        dr(WorkOrderMain.Fields.Description.ToString()) = utxDescription.Text
+        dr(WorkOrderMain.Fields.Order_Number.ToString()) = CtlWorkOrderInfo1.utxWorkOrderNumber.Text
 
-        dr(WorkOrderMain.Fields.ALTWORKORDERNUMBER.ToString()) = CtlWorkOrderInfo1.utxAltOrderNumber.Text
+        dr(WorkOrderMain.Fields.Alternate_Order_Number.ToString()) = CtlWorkOrderInfo1.utxAltOrderNumber.Text
         ' An empty due date leaves DUEDATE unchanged in the row.
         If isDueDateValid() AndAlso CtlWorkOrderInfo1.utxDueDate.Text <> String.Empty Then
-            dr(WorkOrderMain.Fields.DUEDATE.ToString()) = CtlWorkOrderInfo1.utxDueDate.Text
+            dr(WorkOrderMain.Fields.Due_Date.ToString()) = CtlWorkOrderInfo1.utxDueDate.Text
         End If
         If isDueDateValid() Then Return True Else Return False
     End Function
@@ -367,28 +367,28 @@ Partial Public Class frm_WorkOrderDetail
 
         Try
             Dim dr As DataRow = m_dsWorkOrder.Tables("WorkOrderMain".ToString).Rows(0)
-            dr(WorkOrderMain.Fields.PortalRequest.ToString()) = utxPortalRequest.Text
-            dr(WorkOrderMain.Fields.ShortDescription.ToString()) = utxDescription.Text
-            dr(WorkOrderMain.Fields.WorkOrderNumber.ToString()) = CtlWorkOrderInfo1.utxWorkOrderNumber.Text
+            dr(WorkOrderMain.Fields.Portal_Request.ToString()) = utxPortalRequest.Text
+            dr(WorkOrderMain.Fields.Description.ToString()) = utxDescription.Text
+            dr(WorkOrderMain.Fields.Order_Number.ToString()) = CtlWorkOrderInfo1.utxWorkOrderNumber.Text
 
-            Dim ioName As String = WorkOrderMain.Fields.ALTWORKORDERNUMBER.ToString
+            Dim ioName As String = WorkOrderMain.Fields.Alternate_Order_Number.ToString
             ' The length check runs after the earlier fields are written, so a False return
             ' leaves those fields already changed in the row.
             If Len(CtlWorkOrderInfo1.utxAltOrderNumber.Text) > m_dsWorkOrder.Tables("WorkOrderMain").Columns(ioName).MaxLength Then
                 DisplayMessage.ShowErrorForm(Me, New UniqueException(ioName & " value exceeds field length."), ExceptionMessageBoxSymbol.Question, "")
                 Return False
             End If
-            dr(WorkOrderMain.Fields.ALTWORKORDERNUMBER.ToString()) = CtlWorkOrderInfo1.utxAltOrderNumber.Text
+            dr(WorkOrderMain.Fields.Alternate_Order_Number.ToString()) = CtlWorkOrderInfo1.utxAltOrderNumber.Text
             If isDueDateValid() AndAlso CtlWorkOrderInfo1.utxDueDate.Text <> String.Empty Then
-                dr(WorkOrderMain.Fields.DUEDATE.ToString()) = CtlWorkOrderInfo1.utxDueDate.Text
+                dr(WorkOrderMain.Fields.Due_Date.ToString()) = CtlWorkOrderInfo1.utxDueDate.Text
             End If
 
             ' A new GUID is generated on every call, so each create attempt sends a fresh
             ' order id.
-            dr(WorkOrderMain.Fields.WORKORDERGUID.ToString()) = Guid.NewGuid()
+            dr(WorkOrderMain.Fields.GUID.ToString()) = Guid.NewGuid()
 
-            dr(WorkOrderMain.Fields.CREATEDON.ToString()) = Now
-            dr(WorkOrderMain.Fields.CREATEDBYGUID.ToString()) = ApplicationData.Privileges.UserGUID
+            dr(WorkOrderMain.Fields.System_Open_Date.ToString()) = Now
+            dr(WorkOrderMain.Fields.Created_By_User_GUID.ToString()) = ApplicationData.Privileges.UserGUID
 
             dr(WorkOrderMain.Fields.WorkFlowGUID.ToString()) = m_WorkFlowGUID
 
@@ -396,13 +396,13 @@ Partial Public Class frm_WorkOrderDetail
 
             Dim dt As DataTable = m_dsWorkOrder.Tables("WorkOrderStatic")
             For Each row As DataRow In dt.Rows
-                row(WorkOrderMain.Fields.CREATEDBYGUID.ToString()) = ApplicationData.Privileges.UserGUID
+                row(WorkOrderMain.Fields.Created_By_User_GUID.ToString()) = ApplicationData.Privileges.UserGUID
 
                 For Each col As DataColumn In dt.Columns
                     Select Case col.ColumnName
                         ' Identity and audit columns are skipped so the GUID and creator
                         ' values set above on the main row are kept.
-                        Case WorkOrderStatic.Fields.GUID.ToString, WorkOrderStatic.Fields.ADJUSTABLEGUID.ToString, WorkOrderStatic.Fields.WORKORDERMAINGUID.ToString, WorkOrderStatic.Fields.WORKORDERMODELGUID.ToString, WorkOrderStatic.Fields.USERGUID.ToString, WorkOrderStatic.Fields.CREATEDBYGUID.ToString, WorkOrderStatic.Fields.CREATEDON.ToString
+                        Case WorkOrderStatic.Fields.GUID.ToString, WorkOrderStatic.Fields.ADJUSTABLEGUID.ToString, WorkOrderStatic.Fields.GUID.ToString, WorkOrderStatic.Fields.WORKORDERMODELGUID.ToString, WorkOrderStatic.Fields.USERGUID.ToString, WorkOrderStatic.Fields.Created_By_User_GUID.ToString, WorkOrderStatic.Fields.Open_Date.ToString
                             ' skip these columns as they are set or do not contain data
                         Case Else
                             ' Every remaining static column must also exist in WorkOrderMain,

@@ -31,7 +31,7 @@ Partial Public Class frm_WorkOrderDetail
             ' m_WorkOrderGUID must be assigned before this runs, because it is the only key passed
             ' to the component lookup.
             model.HashTable("GUID") = m_WorkOrderGUID
-            Unique.Cairs.WinController.TransferControl(model)
+            WinController.TransferControl(model)
 
             Dim ComponentHelper = New Unique.Framework.Orders.CustomBO.Component.Model.ComponentModelHelper(model)
             Dim retVal = ComponentHelper.Component

@@ -141,9 +141,9 @@ Partial Public Class frm_WorkOrderDetail
             End If
             amcWorkOrder2.Initialize(m_WorkOrder.MainDataSet, workOrderStaticDT)
 
-            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.LastModifiedTime)).Format = "g"
-            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.LastModifiedTime)).Header.Caption = "Last Opened"
-            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.LastModifiedBy)).Header.Caption = "Last Opened By"
+            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Last_Activity_Date)).Format = "g"
+            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Last_Activity_Date)).Header.Caption = "Last Opened"
+            amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.UserGUID)).Header.Caption = "Last Opened By"
             amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Created_By_User_GUID)).Header.Caption = "Created By"
 
             m_switchGUID = Unique.Utilities.GuidHelper.ObjectToGuid(Me.m_WorkOrder.MainDataSet.Tables(scoWOAdjustable.ViewName.ToString).Rows(0)(scoWOAdjustable.Fn(Common.Schema.View.WorkOrderAdjustable.Fields.FacilityGUID)))
@@ -321,11 +321,11 @@ Partial Public Class frm_WorkOrderDetail
         Dim notActiveInTFCount As Integer = 0
         For Each WorkCenterObj In p_WorkOrder.WorkCenterList
             ' If there is any work center in a new Status in the whole workorder return
-            If WorkCenterObj.WorkCenterStatus = clsWorkCenter.WorkCenterStatusTypes.wcNew AndAlso WorkCenterObj.IsOptional = False Then Exit Sub
+            If WorkCenterObj.WorkCenterStatus = WorkOrderMain.CurrentStatus.Created AndAlso WorkCenterObj.IsOptional = False Then Exit Sub
 
             ' The first not active work center is set to new, then return
-            If WorkCenterObj.WorkCenterStatus = clsWorkCenter.WorkCenterStatusTypes.wcNotActive AndAlso WorkCenterObj.IsOptional = False Then
-                WorkCenterObj.WorkCenterStatus = clsWorkCenter.WorkCenterStatusTypes.wcNew
+            If WorkCenterObj.WorkCenterStatus = WorkOrderMain.CurrentStatus.NotActive AndAlso WorkCenterObj.IsOptional = False Then
+                WorkCenterObj.WorkCenterStatus = WorkOrderMain.CurrentStatus.Created
                 Exit Sub
             End If
         Next
@@ -489,7 +489,7 @@ Partial Public Class frm_WorkOrderDetail
                 End If
 
                 'refresh form
-                m_WorkOrder.LogWorkOrderActivity("Work Center Removed: " & p_WorkCenterObj.Name, DTO.Table.WorkOrderActivity.LogSource.Portal)
+                m_WorkOrder.LogWorkOrderActivity("Work Center Removed: " & p_WorkCenterObj.Name, Unique.DTO.Table.WorkOrderActivity.LogSource.Portal)
                 ' SetUpForm runs first, then InitForm rebuilds header, access and work-center
                 ' layout from the changed list.
                 SetUpForm()
@@ -555,11 +555,11 @@ Partial Public Class frm_WorkOrderDetail
                 'find direction, then put it in the drop down
                 CtlWorkOrderInfo1.utxWorkFlowSelection.Text = GetWorkFlowName(dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.WorkflowGUID.ToString).ToString)
                 CtlWorkOrderInfo1.utxWorkOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Order_Number.ToString).ToString
-                CtlWorkOrderInfo1.utxAltOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.AlternateOrderId.ToString).ToString
+                CtlWorkOrderInfo1.utxAltOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Alternate_Order_Number.ToString).ToString
                 ' For an existing order, read-only state of description and portal request comes
                 ' from the adjustable table's column settings.
                 Dim descIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.WorkOrderDescription.ToString))
-                utxDescription.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.WorkOrderDescription.ToString).ToString
+                utxDescription.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Description.ToString).ToString
                 utxDescription.ReadOnly = descIsReadOnly
                 Dim portalIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.PortalRequest.ToString))
                 utxPortalRequest.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Portal_Request.ToString).ToString

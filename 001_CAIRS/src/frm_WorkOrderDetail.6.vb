@@ -340,7 +340,7 @@ Partial Public Class frm_WorkOrderDetail
 
         If m_WorkOrder.CurrentWOStatus = WorkOrderMain.CurrentStatus.Started Then
             'make sure user has privledge before going to the hold process
-            If Privileges.ActionAllowed("WorkOrderHold.UPDATE") = False Then
+            If Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed("WorkOrderHold.UPDATE") = False Then
                 DisplayMessage.Show("You do not have permission to put work orders on hold.  (WorkOrderHold.UPDATE permission)")
                 Return False
             End If
@@ -371,7 +371,7 @@ Partial Public Class frm_WorkOrderDetail
             End Using
         ElseIf m_WorkOrder.CurrentWOStatus = WorkOrderMain.CurrentStatus.OnHold Then
             'make sure user has privledge before going to the hold process
-            If Privileges.ActionAllowed("WorkOrderHold.UPDATE") = False Then
+            If Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed("WorkOrderHold.UPDATE") = False Then
                 DisplayMessage.Show("You do not have permission to release a work order from hold.  (WorkOrderHold.UPDATE permission)")
                 Return False
             End If
@@ -424,7 +424,7 @@ Partial Public Class frm_WorkOrderDetail
     ''' <remarks></remarks>
     Public Sub CancelWorkOrder()
         'We need check privileges before we cancel the work order
-        If Privileges.ActionAllowed("WorkOrderCancel.UPDATE") = False Then
+        If Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed("WorkOrderCancel.UPDATE") = False Then
             DisplayMessage.Show("You do not have permission to cancel work orders.  (WorkOrderCancel.UPDATE permission)")
             Exit Sub
         End If
@@ -470,7 +470,7 @@ Partial Public Class frm_WorkOrderDetail
                     m_WorkOrder.SetWorkCenterStatus(WCGuid, WorkOrderMain.CurrentStatus.Closed)
 
                     'log the close of work center
-                    Dim logActivity As String = "Work center: " & m_WorkOrder.ActiveWorkCenter.Name.ToString & " closed by " & Privileges.UserName
+                    Dim logActivity As String = "Work center: " & m_WorkOrder.ActiveWorkCenter.Name.ToString & " closed by " & Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserName
                     m_WorkOrder.LogWorkOrderActivity(logActivity, DTO.Table.WorkOrderActivity.LogSource.App)
 
                     ' When other updates remain, the form stays open for optional work centers to

@@ -35,19 +35,19 @@ Partial Public Class frm_WorkOrderDetail
             ' Components already present at the previous load are skipped, so components present
             ' when the screen first loaded never write to the order.
             If Not m_lastComponentRecords.Contains(compGuid) Then
-                Select Case CType(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.CollabType)), Framework.Orders.Keys.Component)
-                    Case Framework.Orders.Keys.Component.Account
+                Select Case CType(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.CollabType)), Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType)
+                    Case Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Account
                         'Copy fields sent by account, if they are empty to start with
-                        Dim existingAccountLong As Guid = GuidHelper.ObjectToGuid(amcWorkOrder1.CurrentFieldValue(Schema.WorkOrderMain.Fields.AcctLong.ToString, True, False, False))
+                        Dim existingAccountLong As Guid = GuidHelper.ObjectToGuid(amcWorkOrder1.CurrentFieldValue(Schema.WorkOrderMain.Fields.AccountGUID.ToString, True, False, False))
                         ' Fill only an empty account reference; an account already on the order is
                         ' never replaced.
                         If existingAccountLong = Guid.Empty Then
-                            amcWorkOrder1.UpdateReferenceFieldValue(Schema.WorkOrderMain.Fields.AcctLong.ToString, compGuid)
+                            amcWorkOrder1.UpdateReferenceFieldValue(Schema.WorkOrderMain.Fields.AccountGUID.ToString, compGuid)
 
                             'Update with any address or name info
                             If m_columnChangeHelper IsNot Nothing Then m_columnChangeHelper.UpdateFieldsFromCurrentSubscriber()
                         End If
-                    Case Framework.Orders.Keys.Component.Device
+                    Case Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Set_Device
                         Dim existingComponentLong As Guid = GuidHelper.ObjectToGuid(amcWorkOrder1.CurrentFieldValue(Schema.WorkOrderMain.Fields.Received_DeviceLong.ToString, True, False, False))
                         ' Same rule as accounts: an existing received device is never replaced.
                         If existingComponentLong = Guid.Empty Then
@@ -138,8 +138,8 @@ Partial Public Class frm_WorkOrderDetail
         Dim dtorderFields As System.Data.DataTable = m_WorkOrder.MainDataSet.Tables("WorkOrderField")
         Dim worf As New Schema.WorkOrderField
         For Each dr As System.Data.DataRow In dtorderFields.Rows
-            Dim recType As String = dr(worf.Fn(Schema.WorkOrderField.Fields.FieldName, False)).ToString
-            Dim fieldValue As String = dr(worf.Fn(Schema.WorkOrderField.Fields.FieldValue, False)).ToString
+            Dim recType As String = dr(worf.Fn(Schema.WorkOrderField.Fields.Standard_Field_Name, False)).ToString
+            Dim fieldValue As String = dr(worf.Fn(Schema.WorkOrderField.Fields.Value, False)).ToString
             'We only want to check that carries multiple values, so don't 
             'even try if we know its not on the call list
             If recType = "Component" And fieldValue = comptype.ToString Then
@@ -422,9 +422,9 @@ Partial Public Class frm_WorkOrderDetail
                 Case sm.Fn(Schema.SetMain.Fields.CellPhoneLong, False)
                     'Hack. CellPhoneLong is a 3rd party field when on the order, but not saved as such.
                     thisControlName = wom.Fn(Schema.WorkOrderMain.Fields.ThirdPartySerialNumberLong, False)
-                Case wom.Fn(Schema.WorkOrderMain.Fields.AcctLong, False)
+                Case wom.Fn(Schema.WorkOrderMain.Fields.AccountGUID, False)
                     'copy the account name to the new related name
-                    thisControlName = wom.Fn(Schema.WorkOrderMain.Fields.AcctLong, False)
+                    thisControlName = wom.Fn(Schema.WorkOrderMain.Fields.AccountGUID, False)
                 Case sm.Fn(Schema.SetMain.Fields.BA_No, False)
                     thisControlName = wom.Fn(Schema.WorkOrderMain.Fields.Received_BA_No, False)
                 ' SerialShort and SerialLong both map to Received_DeviceLong. If both columns

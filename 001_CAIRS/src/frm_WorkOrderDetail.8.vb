@@ -1,3 +1,4 @@
+Imports Unique.Utilities
 Imports Unique
 Imports Unique.CAIRS
 Imports Unique.CAIRS.Common
@@ -233,7 +234,7 @@ Partial Public Class frm_WorkOrderDetail
     Private Function GetSetManagementListFromSetTable(ByVal p_SetMainTbl As DataTable) As DataTable
         If p_SetMainTbl.Rows.Count = 0 Then Return p_SetMainTbl
 
-        Dim locModelState As New ModelState(Controller.Action.SetManagement.SELECT.GetSetManagementList)
+        Dim locModelState As New ModelState(Unique.CAIRS.Common.Actions.SetManagement.GetSetManagementList)
         Dim schemaSetMain As New Schema.SetMain
         Dim colName As String = schemaSetMain.Fn(Schema.SetMain.Fields.GUID, False)
 

@@ -215,7 +215,7 @@ Partial Friend Class BillExecution
                     Dim staccountType As Common.Schema.BillingAccount.Account_Type = accTypeLoader.LoadAccountType(newRecord.BillingAccountGUID)
                     Dim loader As New CyclePlanLoader(manager)
                     loader.AccountType = staccountType
-                    Dim plan As Common.Schema.BillingCyclePlan = loader.Load(connection)
+                    Dim plan As Common.Helpers.Utility.Billing.BillingCyclePlan = loader.Load(connection)
                     Dim fieldValue As CyclePlan.FieldValueClass = plan.GetBillCyclePlanGUIDFromBillEndDate(newRecord.BillToDate, staccountType)
 
                     ' In balance-only mode the cycle plan GUID is left unchanged, but

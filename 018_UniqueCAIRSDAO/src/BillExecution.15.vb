@@ -211,7 +211,7 @@ Partial Friend Class BillExecution
         Friend ReadOnly Property Previous_Balance As Decimal
             Get
                 Dim prevBalance As Decimal
-                Dim balFld = m_schBalance.Fn(PortalBalanceCombined.Fields.fiscal_start_balance)
+                Dim balFld = m_schBalance.Fn(Cairs.Common.Schema.BilledHistory.Fields.Previous_Balance)
                 If m_drCurrent.IsNull(balFld) Then
                     prevBalance = Nothing
                 Else

@@ -65,7 +65,7 @@ Partial Friend Class BillExecution
             End Get
         End Property
 
-        Public ReadOnly Property ShouldDistributeByType(ByVal deliveryMethod As CAIRS.Common.Schema.BillingAccount.DeliveryMethod) As Boolean
+        Default Public ReadOnly Property ShouldDistributeByType(ByVal deliveryMethod As CAIRS.Common.Schema.BillingAccount.DeliveryMethod) As Boolean
             Get
                 Select Case deliveryMethod
                     Case CAIRS.Common.Schema.BillingAccount.DeliveryMethod.Printer

@@ -124,23 +124,23 @@ Partial Friend Class BillExecution
             ' type is labelled "Cost:" and shown in the blue currency style.
             Select Case totalType
                 Case TotalType.TotalCost
-                    row.AddValue("Total Cost:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Bold)
+                    row.AddValue("Total Cost:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Header)
                     forPayment = True
                 Case TotalType.Payment
-                    row.AddValue("Total Payments:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Bold)
+                    row.AddValue("Total Payments:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Header)
                     forPayment = True
                 Case TotalType.Adjustment
-                    row.AddValue("Total Adjustments:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Bold)
+                    row.AddValue("Total Adjustments:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Header)
                     forPayment = True
                 Case Else
-                    row.AddValue("Cost:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Bold)
+                    row.AddValue("Cost:", Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Header)
                     forPayment = False
             End Select
 
             If forPayment Then
                 row.AddValue(costs.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.Currency)
             Else
-                row.AddValue(costs.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.CurrencyBlue)
+                row.AddValue(costs.Sum, Utilities.XLSX.Workbook.Worksheet.RowValue.CellStyles.CurrencySummary)
             End If
 
             Return row

@@ -559,7 +559,7 @@ Partial Class BillExecution
                             ' The days past due are appended only when this byte equals 1.
                             ' With a 12-day lag the result reads "Account is <b>...</b> by 12
                             ' day(s)."
-                            Dim isOverdue As Boolean = CType(dt.Rows(0)(sch.FnStanding(Schema.View.AccountBalanceWithStanding.AdditionalFields.AccountStatus)), Byte) = 1
+                            Dim isOverdue As Boolean = CType(dt.Rows(0)(sch.FnStanding(Schema.View.AccountBalanceWithStanding.AdditionalFields.Account_Standing)), Byte) = 1
                             If isOverdue Then
                                 Dim dayBehind As Integer = CType(dt.Rows(0)(sch.Fn(Schema.View.AccountDaysPastDue.Fields.Days_Past_Due)), Integer)
                                 m_AccountOverdueStatus &= " by " & CType(dayBehind, String) & " day(s)"

@@ -175,7 +175,7 @@ Partial Friend Class BillExecution
         ' summary is listed with no date filter.
         If billedDate <> Nothing Then
             Dim gr As New Search.Group(SearchOperator.[And])
-            Dim fieldName As String = schPB.Fn(schPB.BillCompleted, False)
+            Dim fieldName As String = schPB.Fn(View.PortalConsolidatedCharges.Fields.BillCompleted, False)
             gr.AddItemToSearch(New Search.Item(fieldName, "=", billedDate, DbType.Date))
             DoList(p_modelState, gr, "BillExecution.List.SummaryByDate", strEmptyOB, Nothing)
         Else

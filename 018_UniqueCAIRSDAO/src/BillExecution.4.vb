@@ -32,7 +32,7 @@ Partial Friend Class BillExecution
             SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_OneTime_Charge.ToString, "Mission Funded One-Time Charge")
             SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_Recurring_Charge.ToString, "Mission Funded Recurring Charge")
             SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_Call_Charge.ToString, "Mission Funded Call Charge")
-            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.TotalDepartmentCharges.ToString, "Mission Funded Charges")
+            SetColumnCaptionIfColumnExists(dt, Schema.View.PortalBillCombinedSummary.Fields.Mission_Funded_Charges.ToString, "Mission Funded Charges")
         End If
     End Sub
 

@@ -170,7 +170,7 @@ Partial Friend Class BillExecution
             ' The dynamic and classic flags are independent. When both are set, the dynamic
             ' process runs first and the classic delivery then runs on the same model state.
             shouldRunDynamic = ObSys.ShowDynamicMenus(strMethodValue)
-            shouldRunClassic = ObSys.ShowClassicMenus(strMethodValue)
+            shouldRunClassic = ObSys.ShowClassicMenus
 
         End Using
 

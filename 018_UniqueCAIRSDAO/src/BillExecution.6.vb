@@ -342,7 +342,7 @@ Partial Class BillExecution
                 ' a long time to build.
                 cm.CommandTimeout = 0
                 cm.CommandType = CommandType.StoredProcedure
-                helpDAO.DB.AddInParameter(cm, schema.PN(Common.Schema.StoredProcedure.XmlBill.Params.iBilledHistoryItemId, True), DbType.Guid, helpDeliver.Values.BilledHistoryGUID)
+                helpDAO.DB.AddInParameter(cm, schema.PN(Common.Schema.StoredProcedure.XmlBill.Params.billHistoryGuid, True), DbType.Guid, helpDeliver.Values.BilledHistoryGUID)
                 cm.Connection = cn
                 cn.Open()
 
@@ -444,7 +444,7 @@ Partial Class BillExecution
             ' Progress is pushed only every 100 records to limit logging calls.
             If processManager.CurrentRecord Mod 100 = 0 Then processManager.UpdateCurrentRecord(False)
 
-            Dim folderText As String = rowAccount(schema.Fn(Common.Schema.BillingAccountFolderAssoc.Fields.BillingAccountName, False)).ToString
+            Dim folderText As String = rowAccount(schema.Fn(Common.Schema.BillingAccountFolderAssoc.Fields.Folder_Name, False)).ToString
             folderText = GetAccountFolderFullPath(folderText, settings)
 
             If System.IO.Directory.Exists(folderText) Then Utilities.FileHelperFunctions.DelTree(folderText)
@@ -517,7 +517,7 @@ Partial Class BillExecution
         End If
         processManager.UpdateTotalRecordsToProcess(dtFolder.Rows.Count)
 
-        Dim idxFolderName As Integer = dtFolder.Columns(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.DistributionFolderPath)).Ordinal
+        Dim idxFolderName As Integer = dtFolder.Columns(schema.FnAdditional(Common.Schema.View.BillsByFolder.AdditionalFields.Account_Folder_Name)).Ordinal
         Dim idxBillHistoryFolderGuid As Integer = dtFolder.Columns(schema.Fn(Common.Schema.BilledHistoryFolderAssoc.Fields.GUID, False)).Ordinal
         For Each rowFolder As DataRow In dtFolder.Rows
             Meta.Process.DbPause.CheckPauseOrShutdown()

@@ -110,7 +110,7 @@ Partial Friend Class BillExecution
         End If
 
         Dim summarySchema As New View.BilledHistoryCombinedCostByExtensionSummary
-        MyBase.DoList(p_modelState, "BillExecution.List.BillInfoByNumberOrCircuit", summarySchema.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.First_Column), " ORDER BY " & summarySchema.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.SortOrder))
+        MyBase.DoList(p_modelState, "BillExecution.List.BillInfoByNumberOrCircuit", summarySchema.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.BilledHistoryGUID), " ORDER BY " & summarySchema.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Item_Number_or_Name))
 
         UpdateCaptionsForNumberCircuitSummaryDetails(p_modelState)
     End Sub
@@ -141,9 +141,9 @@ Partial Friend Class BillExecution
             End If
             ' Mission-funded captions apply to every account type. Each caption is set only when
             ' its column is present in the table.
-            SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.NoCharge_OT_Charges.ToString, "Total Mission Funded One Time Charges")
-            SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.NoCharge_MR_Charges.ToString, "Total Mission Funded Recurring Charges")
-            SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.NoCharge_CL_Charges.ToString, "Total Mission Funded Call Charges")
+            SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_One_Time_Charges.ToString, "Total Mission Funded One Time Charges")
+            SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_Recurring_Charges.ToString, "Total Mission Funded Recurring Charges")
+            SetColumnCaptionIfColumnExists(dt, View.BilledHistoryCombinedCostByExtensionSummary.Fields.Total_Mission_Funded_Call_Charges.ToString, "Total Mission Funded Call Charges")
         End If
     End Sub
 
@@ -288,7 +288,7 @@ Partial Friend Class BillExecution
         sqlBuilder.AddRawSQLText(setSchema.Fn(Schema.SetMain.Fields.Set_Type, True))
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), basAssocSchema.TableName, basAssocSchema.RecordGuidFieldName, True, Nothing))
-        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), pnSchema.ViewName, pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Set_GUID), False, Nothing, False))
+        sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), pnSchema.ViewName, pnSchema.Fn(View.PrimaryNumberOnSet.Fields.GUID), False, Nothing, False))
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(basAssocSchema.BilledAssignmentGUIDFieldName, " IS ", DBNull.Value, DbType.Guid)
 

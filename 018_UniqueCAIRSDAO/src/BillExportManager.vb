@@ -323,7 +323,7 @@ Partial Class BillExecution
                                         myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.CurrencySummary)
 
                                     Case Else
-                                        myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.BoldNormal)
+                                        myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.Header)
                                 End Select
 
                             Next

@@ -80,13 +80,14 @@ Public Class BilledAssignment
 
     Private Sub DoConvertToCallNumberBilling(ByVal p_modelState As Utilities.ModelState)
 
-        Dim clsConvertToCallNumberBilling As New Framework.ClassicBilling.Repair.ConvertToCallNumberBilling(CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing), False)
+        Dim clsConvertToCallNumberBilling As New Common.Helpers.DAOCore.Repair.Billing.ConvertToCallNumber.Conversion(CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing))
 
-        Dim stats As CallNumberBillingStats = clsConvertToCallNumberBilling.RunRepair(New ProgressMessage)
+        Dim stats As New ProgressMessage
+        clsConvertToCallNumberBilling.RunRepair(stats)
 
         ' The repair's summary goes back to the caller through the model state rather than a
         ' return value.
-        p_modelState.HashTable("ReturnMessage") = stats.BuildMessage(True)
+        p_modelState.HashTable("ReturnMessage") = stats.CurrentMessage & " " & stats.CurrentRecord.ToString & " billing records were read."
 
     End Sub
 

@@ -960,8 +960,8 @@ Public Class BillingReportTemplate
 
             If m_UserPrivs.IsLimitedByOwnership Then
                 defaultsearchAndCustomSearchGroup.AddGroupToSearch(
-                    m_UserPrivs.LimitByOwnershipAddSearch(m_schAccount.ViewName, m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.OwnerUserName, False),
-                                                          m_schAccount.ViewFieldItem(Schema.View.AccountConsolidatedList.Fields.OwnerLastName)))
+                    m_UserPrivs.LimitByOwnershipAddSearch(m_schAccount.ViewName, m_schAccount.Fn(Schema.View.AccountConsolidatedList.Fields.SubscriberGUID, False),
+                                                          m_schAccount.ViewFieldItem(Schema.View.AccountConsolidatedList.Fields.TCOGuid)))
             End If
 
             Dim defaultSearchGroupSub_Or As New Search.Group(Search.SearchOperator.And)
@@ -996,7 +996,7 @@ Public Class BillingReportTemplate
             Dim tcoGuid As Guid = m_reportHelper.TCOGuid
 
             Dim ItemTCO As New Unique.Utilities.Search.Item(accountTCO.Fn(Schema.View.AccountTCOResolved.Fields.TCOGuid, False), "=", tcoGuid, DbType.Guid, "", SimpleSqlFunctionType.None)
-            Dim fnBacGuid As String = accountTCO.Fn(Schema.View.AccountTCOResolved.Fields.BillingAccountGUID, False)
+            Dim fnBacGuid As String = accountTCO.Fn(Schema.View.AccountTCOResolved.Fields.GUID, False)
             Dim dtQuery As DataTable = MyBase.DoSelectWithoutDisplay(accountTCO.ViewName, ItemTCO, False, Nothing, 0, fnBacGuid, Nothing, False)
 
             Dim fnBACPos As Integer = dtQuery.Columns(fnBacGuid).Ordinal

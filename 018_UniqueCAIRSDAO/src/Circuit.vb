@@ -77,9 +77,8 @@ Public Class Circuit : Inherits DAOBase
         Dim Field_LocationBuildingGUID As String = Common.Schema.Circuit.Fields.Location_Building_MISC_Key.ToString
         Dim field_AssignmentSiteOrgGUID As String = Common.Schema.Circuit.Fields.Site_Organization_MISC_Key.ToString
 
-        ' Site_GUID is an additional field of the circuit list view, not a circuit table
-        ' column.
-        Dim field_SiteGuid As String = Common.Schema.View.CircuitList.AdditionalFields.Site_GUID.ToString
+        ' The site GUID column of the circuit list view (the circuit's SiteGUID).
+        Dim field_SiteGuid As String = Common.Schema.Circuit.Fields.SiteGUID.ToString
 
         Dim circuitGuid As String = Common.Schema.Circuit.Fields.GUID.ToString
         Dim field_CreatedByGuid As String = Common.Schema.Circuit.Fields.CreatedBy.ToString
@@ -195,7 +194,7 @@ Public Class Circuit : Inherits DAOBase
 
         ' Returns every view column plus the TCO manager GUID under the alias TCOGuid. The
         ' model state must hold GUID.
-        Dim sql As String = String.Format("SELECT *, {0} as TCOGuid ", v.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.Service_Location_Organization_Mgr_GUID)) + _
+        Dim sql As String = String.Format("SELECT *, {0} as TCOGuid ", v.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.TCOGuidResolved)) + _
               String.Format("from {0} WHERE ", v.ViewName)
         daoCB.AddRawSQLText(sql)
         daoCB.AddSQLExpression(v.Fn(Common.Schema.Circuit.Fields.GUID), "=", p_modelState.HashTable(Common.Schema.Circuit.Fields.GUID.ToString), DbType.Guid)
@@ -228,7 +227,7 @@ Public Class Circuit : Inherits DAOBase
         Dim item As New Unique.Utilities.Search.Item(fieldNameToSearch, " = ", nameToSearch, DbType.String)
         group.AddItemToSearch(item)
 
-        DoList(p_modelState, group, "Circuit.List")
+        DoList(p_modelState, group, "Circuit.List", Nothing)
     End Sub
 
     ''' <summary>
@@ -318,9 +317,9 @@ Public Class Circuit : Inherits DAOBase
 
             daoCB.AddRawSQLText(" Or ")
 
-            daoCB.AddSQLExpression(vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.Service_Location_Organization_Mgr_GUID), "=", tcoGuid, DbType.Guid)
+            daoCB.AddSQLExpression(vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.TCOGuidResolved), "=", tcoGuid, DbType.Guid)
             daoCB.AddRawSQLText(" Or ")
-            daoCB.AddSQLExpression(vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.Service_Location_Resource_Mgr_GUID), "=", orgGuid, DbType.Guid)
+            daoCB.AddSQLExpression(vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.ResourceManagerGUID), "=", orgGuid, DbType.Guid)
 
         End If
         ' The parentheses keep the OR terms from binding with the AND filters that follow.
@@ -358,7 +357,7 @@ Public Class Circuit : Inherits DAOBase
         If modState.HashTable.Contains("Building_GUID") Then
             buildingGuid = DirectCast(modState.HashTable("Building_GUID"), Guid)
             daoCB.AddRawSQLText(" And ")
-            daoCB.AddSQLExpression(vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.Location_GUID), " = ", buildingGuid, DbType.Guid)
+            daoCB.AddSQLExpression(vW_CircuitList.FnAdditional(Common.Schema.View.CircuitList.AdditionalFields.BuildingGUID), " = ", buildingGuid, DbType.Guid)
         End If
 
         Dim cmd As DbCommand = daoCB.BuildDbCommand(True)

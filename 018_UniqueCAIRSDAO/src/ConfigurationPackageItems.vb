@@ -108,7 +108,7 @@ Public Class ConfigurationPackageItems
 
         ' Captions come from enum names with underscores turned into spaces. For example,
         ' Subcost_Name becomes "Subcost Name".
-        ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost.ToString()).Caption = Replace(Schema.EquipmentServiceMain.Fields.Subcost_Name.ToString(), "_", Space(1))
+        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()).Caption = Replace(Schema.EquipmentServiceMain.Fields.Subcost_Name.ToString(), "_", Space(1))
         ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption = Replace(Schema.EquipmentServiceItem.Fields.Entity_Name.ToString(), "_", Space(1))
     End Sub
 
@@ -208,7 +208,7 @@ Public Class ConfigurationPackageItems
         cb.AddWhereClauseFromSearchGroup(srchGrp, True)
 
         Dim retDS As New DataSet
-        helper.FillDataset(retDS, cb.BuildDbCommand(True), DropDowns.DropDownTableName(Schema.View.EquipmentServiceItemList.Fields.Entity_Name.ToString()), True)
+        helper.FillDataset(retDS, cb.BuildDbCommand(True), DropDowns.DropDownTableName(Schema.View.EquipmentServiceItemList.Fields.Equipment_or_Service_ID.ToString()), True)
 
         'Add a blank option for NONE
         FillMissingDataValueField(retDS.Tables(0), "(none)")
@@ -247,7 +247,7 @@ Public Class ConfigurationPackageItems
         cb.AddWhereClauseFromSearchGroup(serGrp, True)
 
         Dim retDS As New DataSet
-        helper.FillDataset(retDS, cb.BuildDbCommand(True), DropDowns.DropDownTableName(Schema.View.EquipmentServiceItemList.Fields.Entity_Name.ToString()), True)
+        helper.FillDataset(retDS, cb.BuildDbCommand(True), DropDowns.DropDownTableName(Schema.View.EquipmentServiceItemList.Fields.Equipment_or_Service_ID.ToString()), True)
 
         'Add a blank option for NONE
         FillMissingDataValueField(retDS.Tables(0), "(none)")
@@ -307,7 +307,7 @@ Public Class ConfigurationPackageItems
         ' Only the Billable_Cost list gets a "(none)" entry. The Billable_Cost_Guid list offers no
         ' blank choice.
         FillMissingDataValueField(dtServiceCost, "(none)")
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtServiceCost, Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost.ToString())
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtServiceCost, Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString())
     End Sub
 
     Private Function GetDropdown_ForDataset_BillableCostGUID_BuildTable(ByVal p_modelState As Utilities.ModelState, ByVal ds As DataSet,
@@ -432,7 +432,7 @@ Public Class ConfigurationPackageItems
         If fnFirstField = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Service_Cost_Name, False) Then
             colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID, False)
         Else
-            colName = schPack.FnAdditional(Schema.View.ConfigurationPackageItemList.AdditionalFields.Billable_Cost)
+            colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID, False)
         End If
 
         Return helper.FillDataTable(cbData.BuildDbCommand(True), DropDowns.DropDownTableName(colName), True, False)

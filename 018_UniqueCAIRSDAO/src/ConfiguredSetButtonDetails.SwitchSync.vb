@@ -734,7 +734,7 @@ Public Class ConfiguredSetButtonDetails
                 cmdBuilderSelect.AddRawSQLText("SELECT " & Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.GUID, False) & " FROM " & m_schDirectoryLine.TableName & " WHERE ")
                 cmdBuilderSelect.AddSQLExpression(Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID, False), "=", Guid.Empty, DbType.Guid)
                 cmdBuilderSelect.AddRawSQLText(" AND ")
-                cmdBuilderSelect.AddSQLExpression(Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.PortGUID, False), " IS ", DBNull.Value, DbType.Guid)
+                cmdBuilderSelect.AddSQLExpression(Me.SchDirectoryLine.Fn(Schema.DirectoryLine.Fields.SetButtonGUID, False), " IS ", DBNull.Value, DbType.Guid)
 
                 m_dbCmd = cmdBuilderSelect.BuildDbCommand(True)
             End Sub

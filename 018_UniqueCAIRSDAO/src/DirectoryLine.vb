@@ -1022,7 +1022,7 @@ Public Class DirectoryLine
 											{setTypeBySwitchType.TableName} ON {setType.Fn(Common.Schema.SetType.Fields.GUID, True)}=  {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SetTypeGUID, True)}  INNER JOIN
 											{numberPlanListing.TableName} ON {dirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, True)}  = {numberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, True)}  INNER JOIN
 											{switchs.TableName} ON  {setMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, True)}  = {switchs.Fn(Common.Schema.Switch.Fields.GUID, True)} AND {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.SwitchType, True)} = {switchs.Fn(Common.Schema.Switch.Fields.Switch_Type, True)}  INNER JOIN
-												 (SELECT {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID)}, MIN({setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.PATNumberPlanButtonNumber)}) AS LowestButtonNumberOnSet
+												 (SELECT {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID)}, MIN({setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number)}) AS LowestButtonNumberOnSet
 												   FROM {setTypeVirtualButton.TableName}
 												   GROUP BY  {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID)}) AS derivedSetTypeVirtButton ON 
 											 {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.GUID, True)}= derivedSetTypeVirtButton.{setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID)} AND 

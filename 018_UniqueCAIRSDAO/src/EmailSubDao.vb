@@ -177,9 +177,9 @@ Public Class RecordOpener
 
         ' Trouble tickets and work orders are opened under different category keys.
         If isTroubleTicket Then
-            searchCategory = SearchCategoryDefinition.CategoryKey.PK_TroubleTicket
+            searchCategory = SearchCategoryDefinition.CategoryKey.Trouble_Ticket
         Else
-            searchCategory = SearchCategoryDefinition.CategoryKey.PK_WorkOrder
+            searchCategory = SearchCategoryDefinition.CategoryKey.Work_Order
         End If
 
 
@@ -239,7 +239,7 @@ Inherits DAOBase
 
         Dim cmd As New DAOHelper.DAOCommandBuilder(dh)
         cmd.AddRawSQLText("SELECT GUID FROM BuildingEmergencyResponseLocation WHERE ")
-        cmd.AddSQLExpression(Common.Schema.BuildingEmergencyResponseLocation.Fields.BERL_Number.ToString().Trim(), "=", berlNumber, DbType.String)
+        cmd.AddSQLExpression(Common.Schema.BuildingEmergencyResponseLocation.Fields.Emergency_Location_Extension.ToString().Trim(), "=", berlNumber, DbType.String)
 
         Dim Res = dh.DB.ExecuteScalar(cmd.BuildDbCommand)
 

@@ -537,7 +537,7 @@ Public Class EquipmentServiceAssignedItem
         Dim cmd As System.Data.Common.DbCommand = mySql.BuildDbCommand(True)
         ' The table is named for the Name column's dropdown, following the naming rule of
         ' DropDowns.DropDownTableName.
-        helper.FillDataset(dsEquip, cmd, DropDowns.DropDownTableName(View.EquipmentServiceItemList.Fields.Name.ToString()), True)
+        helper.FillDataset(dsEquip, cmd, DropDowns.DropDownTableName(View.EquipmentServiceItemList.Fields.Equipment_or_Service_ID.ToString()), True)
         Dim dt = dsEquip.Tables(0)
 
         FillMissingDataValueField(dt, "(none)")
@@ -614,10 +614,10 @@ Public Class EquipmentServiceAssignedItem
         'Get the value and name tables.
         If m_DynamicBilling Then
             valTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMainDynamic.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name), billedAssnGUID)
-            namTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMainDynamic.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE), billedAssnGUID)
+            namTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMainDynamic.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name), billedAssnGUID)
         Else
             valTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMain.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name), billedAssnGUID)
-            namTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMain.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE), billedAssnGUID)
+            namTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, schBillCostMain.ViewName, schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name), billedAssnGUID)
         End If
 
         'Rename Value to the caption in the other table.
@@ -634,14 +634,14 @@ Public Class EquipmentServiceAssignedItem
 
         ' when editing a cell, for unit name, set the caption to DataValue
         namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name)).ColumnName = dropDownTextCaption
-        Dim dropDownValueCaption As String = Replace(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE.ToString(), "_", Space(1))
+        Dim dropDownValueCaption As String = Replace(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name.ToString(), "_", Space(1))
         'when editing a cell, for unit of measure set the caption to DataValue.
-        namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE)).Caption = dropDownValueCaption
-        namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE)).ColumnName = "DataVALUE"
+        namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name)).Caption = dropDownValueCaption
+        namTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name)).ColumnName = "DataVALUE"
 
         ' when creating a new row for unit of measure, when save, server throws exception, as the dataset already contains the UNIT_OF_MEASURE column.
         ' to fix the exception,  rename unit of measure column name to actual unit of measure value.
-        valTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE)).ColumnName = dropDownValueCaption
+        valTable.Columns(schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name)).ColumnName = dropDownValueCaption
 
         'Apply the dropdown to the column.
         GetDropdown_ForDataset_ApplyDropdown(ds, valTable, Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BILLABLE_ITEM_NAME.ToString())
@@ -660,7 +660,7 @@ Public Class EquipmentServiceAssignedItem
 
         'Set the other field.
         If whichField = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name) Then
-            qryField2 = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.UNIT_OF_MEASURE)
+            qryField2 = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Part_Name)
         Else
             qryField2 = schBillCostMain.Fn(Schema.View.EquipmentServiceMainDropdown.Fields.Equipment_Name)
         End If
@@ -1113,7 +1113,7 @@ Public Class EquipmentServiceAssignedItem
             End If
 
             Dim dtItem = New DTO.Table.EquipmentServiceAssignedItem.DTOBasic
-            Utilities.CopyDTOProperties.CopyPropertiesTo(itemEquipServ, dtItem)
+            Global.Unique.Meta.Tools.Transfer.CopyPropertyValues(itemEquipServ, dtItem)
 
             ' recordExists is the same for every row in the list: True updates each row and False
             ' inserts each row. Every row is written, whether or not its quantity changed.

@@ -215,7 +215,7 @@ Public Class EquipmentServiceMain
             Dim guidValue As Guid = p_modelState.HashTable("GUID")
             recordGuid = guidValue
         End If
-        Dim assocDataSet = LoadRelatedAssociationTableData_DoLoad(recordGuid, "EquipmentServiceMain.ListRelatedSetType", Common.Schema.EquipmentServiceSetTypeAssoc.Fields.IsServiceType.ToString)
+        Dim assocDataSet = LoadRelatedAssociationTableData_DoLoad(recordGuid, "EquipmentServiceMain.ListRelatedSetType", Common.Schema.EquipmentServiceSetTypeAssoc.Fields.BillableCostGUID.ToString)
         p_modelState.HashTable("EquipmentServiceSetTypeAssoc") = assocDataSet
 
     End Sub

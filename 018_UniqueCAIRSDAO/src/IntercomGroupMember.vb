@@ -76,7 +76,7 @@ Public Class IntercomGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         ' button's line. With no SetButton rows, no conditions are added.
         Dim gp1 = New Search.Group(Search.SearchOperator.[OR])
         For Each row As DataRow In workingDs.Tables("SetButton").Rows
-            gp1.AddItemToSearch(New Search.Item(Common.Schema.IntercomGroupMember.Fields.Directory_Line_GUID.ToString, "=", row(Common.Schema.SetButton.Fields.Directory_Line_GUID.ToString), DbType.Guid))
+            gp1.AddItemToSearch(New Search.Item(Common.Schema.IntercomGroupMember.Fields.SetButtonGUID.ToString, "=", row(Common.Schema.SetButton.Fields.GUID.ToString), DbType.Guid))
         Next
 
 

@@ -141,7 +141,7 @@ Public Class PortDetail
     End Sub
 
     Private Sub Do_RequestPorts(ByVal p_modelState As Utilities.ModelState)
-        Dim sr As New Common.Schema.SwitchRequest
+        Dim sr As New SwitchRequest
         Dim sc As New SwitchScript
         Dim switchGUID As Guid = DirectCast(p_modelState.HashTable("SwitchGUID"), Guid)
 

@@ -305,7 +305,7 @@ Public Class PortalRequest : Inherits DAOBase
 
       Dim timpDAOHelper As New DAOHelper
       If myRegSubs = Guid.Empty Then
-        myRegSubs = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(timpDAOHelper, "SubscribersTCOResolved", ViewModel.SubscribersTCOResolved.AdditionalFields.SubscribersGUID.ToString, myTcoSubs, "GUID", False))
+        myRegSubs = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(timpDAOHelper, "SubscribersTCOResolved", UL.SubscriberMain.Fields.GUID.ToString, myTcoSubs, "GUID", False))
         If myRegSubs <> Guid.Empty Then
           row1(UL.WorkProject.Fields.SubscriberGUID.ToString) = myRegSubs
         End If

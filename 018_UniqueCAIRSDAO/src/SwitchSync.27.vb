@@ -176,7 +176,7 @@ Partial Public Class SwitchSync
                     PropertyGUID = Guid.NewGuid
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID)) = PropertyGUID
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
-                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PortGUID)) = cardLKP
                     ' The annex triple is written only when AnnexGUID is set, and the unit
                     ' type triple only when TAG is set.
                     If AnnexGUID <> Guid.Empty Then
@@ -394,12 +394,12 @@ Partial Public Class SwitchSync
                 If AnyButtonNumberMatched Then
                     dtDevNumPlist = GetDirectoryLine_SetButtonGUID(SetButtonGUID)
                     Dim dr As DataRow = dtDevNumPlist.Rows(0)
-                    Dim NumberPlanGUID As Guid = GuidHelper.ObjectToGuid(dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DeviceGuid)), dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)))
+                    Dim NumberPlanGUID As Guid = GuidHelper.ObjectToGuid(dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.SetDevice_GUID)), dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)))
                     PropertyGUID = dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DirLinePropsGUID))
                     ' DeviceGuid is overwritten only when SwitchGUID2 is set. NumberPlanGuid
                     ' is always replaced with the row's listing GUID.
                     If SwitchGUID2 <> Guid.Empty Then
-                        dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.DeviceGuid)) = SwitchGUID2
+                        dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.SetDevice_GUID)) = SwitchGUID2
                     End If
                     dr.Item(nNumPlist.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)) = NPListingGUID  '--22951
                     UpdateDirectoryLineTable(dtDevNumPlist)
@@ -414,7 +414,7 @@ Partial Public Class SwitchSync
                     PropertyGUID = Guid.NewGuid
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID)) = PropertyGUID
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
-                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
+                    drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PortGUID)) = cardLKP
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ManualInstrumentText)) = ManualInstrumentText
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.ProfileDigit)) = ProfileDigits
                     drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PimStringUsedFlag)) = PIMStringUsed
@@ -499,7 +499,7 @@ Partial Public Class SwitchSync
             PropertyGUID = Guid.NewGuid
             drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.GUID)) = PropertyGUID
             drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.NumberPlanListing_GUID)) = switchGuid
-            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.DeviceGUID)) = cardLKP
+            drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.PortGUID)) = cardLKP
 
             If AnnexGUID <> Guid.Empty Then
                 drNumPProp.Item(nNumPProp.Fn(Common.Schema.DirectoryLineProperties.Fields.LanguageGUID)) = AnnexGUID

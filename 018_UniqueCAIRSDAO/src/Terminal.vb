@@ -136,8 +136,8 @@ Public Class TerminalBlock
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Settings = New DAOBase.DAOBaseHelper("Terminal Frame Block", DAOBase.DAOBaseHelper.Options.None)
-        Settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.REF_TerminalFrame.ToString
-        Settings.PrimarySortField = View.TerminalFrameUsage.Fields.ColCode.ToString
+        Settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.FrameGUID.ToString
+        Settings.PrimarySortField = View.TerminalFrameUsage.Fields.Row_Number.ToString
         Settings.SecondarySortField = View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString
         Settings.SourceSchema = New Common.Schema.TerminalRowBlockPin
         Settings.Actions.SelectKey = "TerminalBlock.SELECT"
@@ -156,7 +156,7 @@ Public Class TerminalBlock
                 ' m_settings lives on the instance, so this change outlives the request;
                 ' DoList puts REF_TerminalFrame back before each plain list. ListKey stays
                 ' "TerminalBlock.LIST" for this case.
-                m_settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.REF_Terminal.ToString
+                m_settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.TerminalGUID.ToString
                 MyBase.DoList(p_modelState)
             Case Else
                 MyBase.ManageCustomActionKey(p_modelState)
@@ -167,7 +167,7 @@ Public Class TerminalBlock
     ''' Restores the parent field that the ByTerminal case may have left in m_settings.
     ''' </summary>
     Protected Overrides Sub DoList(p_modelState As ModelState)
-        m_settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.REF_TerminalFrame.ToString
+        m_settings.ParentGuidFieldName = View.TerminalFrameUsage.Fields.FrameGUID.ToString
         MyBase.DoList(p_modelState)
     End Sub
 
@@ -178,11 +178,11 @@ Public Class TerminalBlock
 
         Dim returnVal As New StringBuilder
         returnVal.Append(" ORDER BY ")
-        returnVal.Append(View.TerminalFrameUsage.Fields.ColCode.ToString)
+        returnVal.Append(View.TerminalFrameUsage.Fields.Row_Number.ToString)
         returnVal.Append(",")
         returnVal.Append(View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString)
         returnVal.Append(",")
-        returnVal.Append(View.TerminalFrameUsage.Fields.LotPinNo.ToString)
+        returnVal.Append(View.TerminalFrameUsage.Fields.Starting_Pin_In_Connection.ToString)
         Return returnVal.ToString
 
     End Function
@@ -197,15 +197,15 @@ Public Class TerminalBlock
         Dim dt As DataTable = ds.Tables(0)
 
         ' rowTop holds the ordinal of the block's end pin and rowBottom that of its start pin.
-        Dim rowTop As Integer = dt.Columns(View.TerminalFrameUsage.Fields.BlockEndPinNo.ToString).Ordinal
-        Dim rowBottom As Integer = dt.Columns(View.TerminalFrameUsage.Fields.BlockStartPinNo.ToString).Ordinal
+        Dim rowTop As Integer = dt.Columns(View.TerminalFrameUsage.Fields.End_Pin_Number.ToString).Ordinal
+        Dim rowBottom As Integer = dt.Columns(View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString).Ordinal
 
-        Dim guidField As String = View.TerminalFrameUsage.Fields.REF_TerminalFrame.ToString
-        Dim rowField As String = View.TerminalFrameUsage.Fields.ColCode.ToString
+        Dim guidField As String = View.TerminalFrameUsage.Fields.FrameGUID.ToString
+        Dim rowField As String = View.TerminalFrameUsage.Fields.Row_Number.ToString
         Dim pinField As String = View.TerminalFrameUsage.Fields.Start_Pin_Number.ToString
 
-        Dim lotPinField As String = View.TerminalFrameUsage.Fields.LotPinNo.ToString
-        Dim lotPinEndField As String = View.TerminalFrameUsage.Fields.LotEndPinNo.ToString
+        Dim lotPinField As String = View.TerminalFrameUsage.Fields.Starting_Pin_In_Connection.ToString
+        Dim lotPinEndField As String = View.TerminalFrameUsage.Fields.Ending_Pin_In_Connection.ToString
 
         ' Each row is read in both its Original and current versions, so every row must have
         ' both, and both pin values must be non-null and fit in Int16. The first reduced block
@@ -301,8 +301,8 @@ Public Class TerminalConnection
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Settings = New DAOBase.DAOBaseHelper(New Common.Actions.TerminalConnection, "Terminal Connection")
-        Settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.REF_TerminalFrame.ToString
-        Settings.PrimarySortField = View.TerminalConnectionList.Fields.REF_TerminalFrameMultiple.ToString
+        Settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.TerminalGUID.ToString
+        Settings.PrimarySortField = View.TerminalConnectionList.Fields.Sort.ToString
         Settings.SecondarySortField = View.TerminalConnectionList.Fields.ConnectionGUID.ToString
         Settings.SourceSchema = New Common.Schema.TerminalConnection
         Settings.Displays.InsertUpdate = "TerminalConnection.InsertUpdate"
@@ -332,7 +332,7 @@ Public Class TerminalConnection
     ''' </summary>
     Protected Overrides Sub DoList(p_modelState As ModelState)
         m_settings.Actions.ListKey = "TerminalConnection.LIST"
-        m_settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.REF_TerminalFrame.ToString
+        m_settings.ParentGuidFieldName = View.TerminalConnectionList.Fields.TerminalGUID.ToString
         MyBase.DoList(p_modelState)
     End Sub
 
@@ -365,7 +365,7 @@ Public Class TerminalConnection
         cb.AddRawSQLText(schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.Name, True))
         cb.AddRawSQLText(" FROM ")
         cb.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schemaCG.TableName, schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID),
-                                               schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection), True))
+                                               schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.ConnectionGroupGUID), True))
         cb.AddRawSQLText(" WHERE ")
         cb.AddSQLExpression(schemaTC.Fn(Common.Schema.TerminalConnection.Fields.TerminalGUID), "=",
                             terminalGuid, DbType.Guid)
@@ -421,10 +421,10 @@ Public Class TerminalConnection
 
         Dim schemaTerminalAppearanceList As New View.TerminalAppearanceList
         Dim searchGroup As New Unique.Utilities.Search.Group(Search.SearchOperator.[And])
-        Dim groupGuidField As String = schemaTerminalAppearanceList.Fn(View.TerminalAppearanceList.Fields.REF_WorkOrder)
+        Dim groupGuidField As String = schemaTerminalAppearanceList.Fn(View.TerminalAppearanceList.Fields.ConnectionGUID)
         searchGroup.AddItemToSearch(New Search.Item(groupGuidField, "=", Group_Guid, System.Data.DbType.Guid))
         ' add where Terminal_REF = terminal
-        Dim terminalGuidField As String = schemaTerminalAppearanceList.Fn(View.TerminalAppearanceList.Fields.Terminal_REF)
+        Dim terminalGuidField As String = schemaTerminalAppearanceList.Fn(View.TerminalAppearanceList.Fields.TerminalGUID)
         searchGroup.AddItemToSearch(New Search.Item(terminalGuidField, "=", Terminal_Guid, System.Data.DbType.Guid))
         Dim recordsExist As Boolean = RecordInUse(daoHelper, schemaTerminalAppearanceList.ViewName, searchGroup)
         If recordsExist Then
@@ -438,7 +438,7 @@ Public Class TerminalConnection
         Dim schemaTerminalConnection As New Common.Schema.TerminalConnection
         Dim groupGuid As Object = ExecuteScalarByRecord(daoHelper,
                                             schemaTerminalConnection.TableName,
-                                            schemaTerminalConnection.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection),
+                                            schemaTerminalConnection.Fn(Common.Schema.TerminalConnection.Fields.ConnectionGroupGUID),
                                             trnlConnectionGuid, "GUID")
         Return CType(groupGuid, Guid)
 
@@ -483,7 +483,7 @@ Public Class TerminalConnection
         Dim endPathNo As Integer? = ConvHelper.TryInteger(dt.Rows(0).Item(TerminalConnection.EndPathNumber))
         Dim startBindingPostNo As Integer? = ConvHelper.TryInteger(dt.Rows(0).Item(TerminalConnection.StartBindingPost))
         Dim terminalGuid As Guid = GuidHelper.ObjectToGuid(dt.Rows(0).Item(schema.Fn(Common.Schema.TerminalConnection.Fields.TerminalGUID)))
-        Dim connectionGuid As Guid = GuidHelper.ObjectToGuid(dt.Rows(0).Item(schema.Fn(Common.Schema.TerminalConnection.Fields.REF_Connection)))
+        Dim connectionGuid As Guid = GuidHelper.ObjectToGuid(dt.Rows(0).Item(schema.Fn(Common.Schema.TerminalConnection.Fields.ConnectionGroupGUID)))
 
         ' The import values are read above because removing the columns discards them; after
         ' removal only the columns supplied by DoInsertBegin reach DoInsert.

@@ -76,10 +76,10 @@ Public Class TerminalConnectionPath
 
         Dim sgPrimary As New Unique.Utilities.Search.Group(SearchOperator.And)
 
-        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.TerminalFN, schFrameUsage))
+        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.TerminalGUID, schFrameUsage))
         sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.Frame_Name, schFrameUsage))
-        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.TERMINALROWFN, schFrameUsage))
-        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.BLOCKFN, schFrameUsage))
+        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.Row_Number, schFrameUsage))
+        sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.Block_Number, schFrameUsage))
 
         sgPrimary.AddItemToSearch(Do_ListByFrameBlock_AddSearchItem(p_modelState, Schema.View.TerminalFrameUsage.Fields.VERTICALSIDEFN, schFrameUsage))
 
@@ -187,7 +187,7 @@ Public Class TerminalConnectionPath
 
                 'Get the building to filter by
                 Dim buildingGuid As Guid = CType(ExecuteScalarByRecord(New DAOHelper(), "Terminal", Schema.Terminal.Fields.BuildingGUID.ToString, terminalGuid, "GUID"), Guid)
-                Dim strbuilding As String = ExecuteScalarByRecord(New DAOHelper(), "Building", Schema.Building.Fields.BuildingID.ToString, buildingGuid, "GUID").ToString()
+                Dim strbuilding As String = ExecuteScalarByRecord(New DAOHelper(), "Building", Schema.Building.Fields.Building_Name.ToString, buildingGuid, "GUID").ToString()
 
                 'Set the building into the modelstate so it can be copied back down with other connections
                 p_modelState.HashTable("Building") = strbuilding
@@ -247,7 +247,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         'Create a new DataTable to the dataset.  this is to prevent the terminalAppearanceListUI to be loaded when the grid is loaded in the ui.
         Dim dtTemp As New DataTable(schTermApp.viewName)
         dtTemp.Columns.Add(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.TerminalGUID), GetType(Guid))
-        dtTemp.Columns.Add(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionGroupGUID), GetType(Guid))
+        dtTemp.Columns.Add(schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionGUID), GetType(Guid))
         dtTemp.Columns.Add("Start_Path", GetType(Integer))
         dtTemp.Columns.Add("End_Path", GetType(Integer))
         ' The raw path list is dropped here; only the grouped ranges are returned.
@@ -255,7 +255,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         dsData.Tables.Add(dtTemp)
 
         Dim sTerminalGUID As String = schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.TerminalGUID)
-        Dim sConnectionGroupGUID As String = schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionGroupGUID)
+        Dim sConnectionGroupGUID As String = schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionGUID)
 
         If dtDisplay IsNot Nothing Then
             Dim iPathNumber As Integer
@@ -350,7 +350,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         Dim sourceRow As DataRow = dtSource.NewRow
         ' The new source row takes the view row's ConnectionMultipleGUID as its GUID, so later
         ' lookups by GUID find it.
-        sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID))
+        sourceRow(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False)) = viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.GUID))
         Do_Update_ModifyRowValues(viewRow, sourceRow, schMultiple, schView)
         dtSource.Rows.Add(sourceRow)
     End Sub
@@ -359,12 +359,12 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         ' Looks the row up by the view row's Original ConnectionMultipleGUID. A deleted row
         ' only has an Original version, and this still finds the source row when the key was
         ' edited. If nothing matches, indexing the empty result throws.
-        Dim sourceRow As DataRow = CType(dtSource.Select(Utilities.ADOMod.SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
+        Dim sourceRow As DataRow = CType(dtSource.Select(Utilities.ADOMod.SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.GUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
         sourceRow.Delete()
     End Sub
 
     Private Sub Do_Update_ModifyRowInSource(viewRow As DataRow, dtSource As DataTable, schMultiple As ConnectionMultiple, schView As Schema.View.TerminalAppearanceList)
-        Dim sourceRow As DataRow = CType(dtSource.Select(Utilities.ADOMod.SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionMultipleGUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
+        Dim sourceRow As DataRow = CType(dtSource.Select(Utilities.ADOMod.SQLExpr(schMultiple.Fn(Schema.ConnectionMultiple.Fields.GUID, False), CType(viewRow(schView.Fn(Schema.View.TerminalAppearanceList.Fields.GUID), DataRowVersion.Original), Guid).ToString, True, "=", False))(0), DataRow)
         Do_Update_ModifyRowValues(viewRow, sourceRow, schMultiple, schView)
     End Sub
 
@@ -434,7 +434,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.ConnSeqOrder) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.PairOrder) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.RelSeqOrder) & _
-        "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.TerminalPort) & _
+        "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.Port) & _
         "," & schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number)
 
     End Function
@@ -448,7 +448,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
     End Function
 
     Private Function SearchByConnectionGroup(connectionGuid As Guid, schMultiples As Schema.View.TerminalAppearanceList) As Item
-        Return New Item(schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionGroupGUID), "=", connectionGuid, DbType.Guid)
+        Return New Item(schMultiples.Fn(Schema.View.TerminalAppearanceList.Fields.ConnectionGUID), "=", connectionGuid, DbType.Guid)
     End Function
 
 #Region " //// ALLOWED ////"

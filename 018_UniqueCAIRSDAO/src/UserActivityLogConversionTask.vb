@@ -136,7 +136,7 @@ Public Class UserActivityLogConversionTask
 
                         ' The snapshot column is cast to Byte(), so a DBNull snapshot fails
                         ' here and is counted as a failed record.
-                        Dim activityLogger As New Logger(serializer.DeserializeModelState(CType(drUserActivityLog_ModelState(colUser_And_Contact_Activity_Log_ModelState), Byte())), m_UserPrivs)
+                        Dim activityLogger As New Common.WorkOrders.Logger(serializer.DeserializeModelState(CType(drUserActivityLog_ModelState(colUser_And_Contact_Activity_Log_ModelState), Byte())), m_UserPrivs)
 
                         ' Field details are keyed by the activity log ID of the snapshot.
                         activityLogger.ConvertModelStateToFieldDetails(GuidHelper.ObjectToGuid(drUserActivityLog_ModelState(colUser_And_Contact_Activity_Log_ID)))

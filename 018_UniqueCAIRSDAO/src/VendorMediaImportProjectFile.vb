@@ -117,7 +117,7 @@ Public Class VendorMediaImportProjectFile
     ' Nested Schema class for accessing fields and tablename 
     'This is a peer of the VendorMediaImportProjectFile
     Private schTmpList As New View.VendorMediaImportTemplateList
-    Private fldTmpListGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.VendorMediaImportTemplateGUID)
+    Private fldTmpListGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.GUID)
     Private fldTmpListOrder As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Order_Of_Execution)
     Private fldTmpListExclude As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Exclude_Matches)
     Private fldTmpColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Import_Column_Index)
@@ -125,7 +125,7 @@ Public Class VendorMediaImportProjectFile
     Private fldTmpValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Value)
     Private fldTmpEndValue As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.End_Value)
     Private fldTmpFiltGUID As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.Row_FilterGUID)
-    Private fldAltColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.FiltersTemplateColumnGUIDIndex)
+    Private fldAltColIndex As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.AltMap_Column_Index)
     Private fldAltRelateCol As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.AltMap_CAIRS_Related_Column_Name)
     Private fldAltBillCost As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.BillableCostTypeGUID)
     Private fldAltBillable As String = schTmpList.Fn(View.VendorMediaImportTemplateList.Fields.BillableItemGUID)

@@ -157,7 +157,7 @@ Partial Public Class WorkOrderMain
 		' When a telco guid is supplied, but no noc guid, query the noc guid based on the telco guid
 		If (idSubscriberArea <> Guid.Empty) AndAlso (idSubscriberCo = Guid.Empty) Then
 			Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
-			idSubscriberCo = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(dao, "SubscribersTCOResolved", View.SubscribersTCOResolved.AdditionalFields.SubscribersNOCGUID.ToString(), idSubscriberArea, "GUID", False))
+			idSubscriberCo = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(dao, "SubscribersTCOResolved", View.SubscribersTCOResolved.AdditionalFields.TCOGuidResolved.ToString(), idSubscriberArea, "GUID", False))
 			If idSubscriberCo <> Guid.Empty Then
 				orderDr.Item(webLineOut) = idSubscriberCo
 			End If
@@ -325,7 +325,7 @@ Partial Public Class WorkOrderMain
 		' When a telco guid is supplied, but no noc guid, query the noc guid based on the telco guid
 		If (subscriberGuid <> Guid.Empty) AndAlso (tcoGuid = Guid.Empty) Then
 			Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
-			tcoGuid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(dao, "SubscribersTCOResolved", View.SubscribersTCOResolved.AdditionalFields.SubscribersNOCGUID.ToString(), subscriberGuid, "GUID", False))
+			tcoGuid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(dao, "SubscribersTCOResolved", View.SubscribersTCOResolved.AdditionalFields.TCOGuidResolved.ToString(), subscriberGuid, "GUID", False))
 			If tcoGuid <> Guid.Empty Then
 				drWorkOrder(fldSubscriberTco) = tcoGuid
 			End If
@@ -423,7 +423,7 @@ Partial Public Class WorkOrderMain
 
 		' This runs after either build path, so the order's work flow records already exist
 		' when the billed assignment is added.
-		Unique.Framework.Orders.Data.StandardActions.AddRelatedBilledAssignment(workOrderGuid)
+		WorkOrderOrderCreation.AddRelatedBilledAssignment(workOrderGuid)
 	End Sub
 
 	''' <summary>

@@ -370,8 +370,8 @@ Partial Public Class WorkOrderMain
         If p_modelState.HashTable.Contains("GUID") AndAlso (GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID")) = Guid.Empty) Then
             DoList(p_modelState, m_settings.Displays.List, Nothing, Nothing)
         Else
-            ' History is ordered by last change, newest first, rather than by ID.
-            orderByClause = " ORDER BY " & tableExp.Fn(View.WorkOrderListViewExpanded.Fields.BaseChangeDate) & " DESC"
+            ' History (closed orders only) is ordered by close date, newest first.
+            orderByClause = " ORDER BY " & tableExp.Fn(View.WorkOrderListViewExpanded.Fields.Close_Date) & " DESC"
             DoList(p_modelState, searchGroup, m_settings.Displays.List, DoList_OrderByClause(p_modelState, orderByClause), Nothing)
         End If
     End Sub
@@ -410,7 +410,7 @@ Partial Public Class WorkOrderMain
         If p_modelState.HashTable.Contains("GUID") AndAlso (GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID")) = Guid.Empty) Then
             DoList(p_modelState, display, Nothing, Nothing)
         Else
-            orderByClause = " ORDER BY " & tableExp.Fn(View.WorkOrderListViewExpanded.Fields.ID) & " DESC"
+            orderByClause = " ORDER BY " & tableExp.Fn(View.WorkOrderListViewExpanded.Fields.Order_Number) & " DESC"
             DoList(p_modelState, searchGroup, display, DoList_OrderByClause(p_modelState, orderByClause), Nothing)
         End If
     End Sub
@@ -452,9 +452,9 @@ Partial Public Class WorkOrderMain
 
         group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Current_Status), "=", Schema.WorkOrderMain.CurrentStatus.Open, DbType.Int32))
         group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.IsTroubleTicket), "=", IsTrouble, DbType.Boolean))
-        ' Only open orders whose WarnOnCreateByWorkCenterGUID equals the user's GUID are
+        ' Only open orders created by the user (Created_by_User_GUID equals the user's GUID) are
         ' listed.
-        group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.WarnOnCreateByWorkCenterGUID), "=", m_UserPrivs.UserGUID, DbType.Guid))
+        group_By.AddItemToSearch(New Item(tableExp.Fn(Schema.View.WorkOrderListView.Fields.Created_by_User_GUID), "=", m_UserPrivs.UserGUID, DbType.Guid))
 
         If p_modelState.HashTable.Contains("GUID") AndAlso (GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID")) = Guid.Empty) Then
             DoList(p_modelState, display, Nothing, Nothing)

@@ -75,7 +75,7 @@ Public Class WorkOrderProjectPackage
 	Private Sub ListDetails(p_modelState As Utilities.ModelState)
 		Dim p_DisplayKey As String = View.PackageItemDetailList.Fields.Guid.ToString
 		Dim field_GroupBySelection As String = "PackageOrderSelection.List.Details"
-		Dim field_OrderBy As String = $"ORDER BY {View.PackageItemDetailList.Fields.Code.ToString}"
+		Dim field_OrderBy As String = $"ORDER BY {View.PackageItemDetailList.Fields.Name.ToString}"
 
 		If p_modelState.HashTable.Contains("SearchController_SearchGroup") Then
 			Dim p_searchGroup As Utilities.Search.Group
@@ -164,7 +164,7 @@ Public Class WorkOrderProjectPackage
 		' before it can be added to the selection dataset below.
 		Dim dtPackages As DataTable = ds.Tables(0)  ' Keep the empty package.
 		ds.Tables.RemoveAt(0)
-		MyBase.DoList(p_modelState, "PackageOrderSelection.List", Nothing, "ORDER BY " & View.PackageOrderSelectionList.Fields.TaskCodeName.ToString & "," & View.PackageOrderSelectionList.Fields.PlanMode.ToString)
+		MyBase.DoList(p_modelState, "PackageOrderSelection.List", Nothing, "ORDER BY " & View.PackageOrderSelectionList.Fields.Package_Name.ToString & "," & View.PackageOrderSelectionList.Fields.Package_Action.ToString)
 		ds = CType(p_modelState.HashTable("DataSet"), DataSet)
 		' The caller receives the selection tables first and the empty package table last.
 		ds.Tables.Add(dtPackages)	' add the package table back to the list.

@@ -87,8 +87,10 @@ namespace Infragistics.Documents.Report
         public void DrawRectangle(float x, float y, float width, float height) { Record(g => g.DrawRectangle(x, y, width, height)); }
         public void FillRectangle(float x, float y, float width, float height) { Record(g => g.FillRectangle(x, y, width, height)); }
         public void DrawString(float x, float y, string text) { Record(g => g.DrawString(x, y, text)); }
+        public void DrawString(string text) { Record(g => g.DrawString(text)); }
         public void DrawImage(Image image, float x, float y) { Record(g => g.DrawImage(image, x, y)); }
         public void DrawImage(Image image, float x, float y, float width, float height) { Record(g => g.DrawImage(image, x, y, width, height)); }
+        public void DrawImage(Image image, float x, float y, float width, float height, Color color) { Record(g => g.DrawImage(image, x, y, width, height, color)); }
     }
 
     /// <summary>A run of text with its style (null: the element's style).</summary>
@@ -415,25 +417,27 @@ namespace Infragistics.Documents.Report.Section
     internal class SiteElement : ISite
     {
         internal readonly List<object> Children = new List<object>();
+        /// <summary>Null: as high as what it holds.</summary>
+        public Height Height { get; set; }
         public IText AddText(float x, float y) { TextElement t = new TextElement { X = x, Y = y }; Children.Add(t); return t; }
         public ICanvas AddCanvas(float x, float y) { CanvasElement c = new CanvasElement { X = x, Y = y }; Children.Add(c); return c; }
     }
 
     public interface ISectionHeader : ISite
     {
-        float Height { get; set; }
+        new float Height { get; set; }
         bool Repeat { get; set; }
     }
 
     public interface ISectionFooter : ISite
     {
-        float Height { get; set; }
+        new float Height { get; set; }
         bool Repeat { get; set; }
     }
 
     internal class SectionHeaderElement : SiteElement, ISectionHeader, ISectionFooter
     {
-        public float Height { get; set; } = 20;
+        public new float Height { get; set; } = 20;
         public bool Repeat { get; set; } = true;
     }
 

@@ -23,6 +23,8 @@ namespace Infragistics.Documents.Graphics
         public Pen(Color color) : this(color, 1f) { }
         public Pen(Color color, float width) { Color = color; Width = width; }
         public Pen(Pen pen) : this(pen.Color, pen.Width) { }
+        /// <summary>A pen of a System.Drawing pen's colour and width.</summary>
+        public Pen(System.Drawing.Pen pen) : this(new Color(pen.Color), pen.Width) { }
         public Color Color { get; set; }
         public float Width { get; set; }
     }
@@ -107,7 +109,12 @@ namespace Infragistics.Documents.Graphics
         void DrawRectangle(float x, float y, float width, float height);
         void FillRectangle(float x, float y, float width, float height);
         void DrawString(float x, float y, string text);
+        /// <summary>The text at the top left of the drawing surface.</summary>
+        void DrawString(string text);
         void DrawImage(Image image, float x, float y);
         void DrawImage(Image image, float x, float y, float width, float height);
+        /// <summary>The image in the box; the colour is the product's key colour for the image, which
+        /// this stand-in's pages (no transparency keying) do not use.</summary>
+        void DrawImage(Image image, float x, float y, float width, float height, Color color);
     }
 }

@@ -385,6 +385,7 @@ namespace Infragistics.Documents.Report
                     height = Math.Max(height, canvas.Y + b.Height);
                 }
             }
+            if (site.Height != null) height = HeightOf(site.Height, height);
             return new Block { Height = height, Draw = (g, x, y) => { foreach (var p in placed) p.Item3.Draw?.Invoke(g, x + p.Item1, y + p.Item2); } };
         }
 
@@ -637,8 +638,10 @@ namespace Infragistics.Documents.Report
         public void DrawRectangle(float x, float y, float width, float height) { g.DrawRectangle(Pen ?? Graphics.Pens.Black, dx + x, dy + y, width, height); }
         public void FillRectangle(float x, float y, float width, float height) { g.FillRectangle((Brush ?? Graphics.Brushes.Black).MainColor, dx + x, dy + y, width, height); }
         public void DrawString(float x, float y, string text) { g.DrawText(text, Font ?? new Font("Arial", 10), (Brush ?? Graphics.Brushes.Black).MainColor, dx + x, dy + y); }
+        public void DrawString(string text) { DrawString(0, 0, text); }
         public void DrawImage(Image image, float x, float y) { DrawImage(image, x, y, image.Width * 0.75f, image.Height * 0.75f); }
         public void DrawImage(Image image, float x, float y, float width, float height) { g.DrawImage(image, dx + x, dy + y, width, height); }
+        public void DrawImage(Image image, float x, float y, float width, float height, Color color) { DrawImage(image, x, y, width, height); }
     }
 }
 

@@ -144,6 +144,8 @@ namespace Infragistics.Documents.Report
     /// <summary>An area where elements are placed at given positions.</summary>
     public interface ISite
     {
+        /// <summary>The height the site takes in the flow (null: as high as what it holds).</summary>
+        Height Height { get; set; }
         Text.IText AddText(float x, float y);
         ICanvas AddCanvas(float x, float y);
     }

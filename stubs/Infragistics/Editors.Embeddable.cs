@@ -114,7 +114,7 @@ namespace Infragistics.Win
         }
     }
 
-    public class EditorWithText : EmbeddableEditorBase
+    public class EditorWithText : EmbeddableEditorButtonBase
     {
         public EditorWithText() { }
         public EditorWithText(DefaultEditorOwner owner) : base(owner) { }

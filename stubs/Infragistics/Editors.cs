@@ -12,7 +12,7 @@ using Infragistics.Shared;
 namespace Infragistics.Win.UltraWinEditors
 {
     /// <summary>A button shown at the side of an editor; clicking it raises the editor's EditorButtonClick.</summary>
-    public class EditorButton : KeyedSubObjectBase
+    public class EditorButton : EditorButtonBase
     {
         private Appearance appearance;
         public EditorButton() { }
@@ -42,6 +42,21 @@ namespace Infragistics.Win.UltraWinEditors
         public EditorButton Add(string key) { EditorButton b = new EditorButton(key); Add(b); return b; }
         public void Remove(EditorButton button) { InternalRemove(button); editor.LayoutButtons(); }
         public void Clear() { InternalClear(); editor.LayoutButtons(); }
+
+        /// <summary>Walks the buttons in order (Current is the button as an EditorButtonBase).</summary>
+        public new EditorButtonBaseEnumerator GetEnumerator() { return new EditorButtonBaseEnumerator(items); }
+
+        public class EditorButtonBaseEnumerator : IEnumerator<EditorButtonBase>
+        {
+            private readonly List<EditorButton> buttons;
+            private int index = -1;
+            internal EditorButtonBaseEnumerator(List<EditorButton> buttons) { this.buttons = buttons; }
+            public EditorButtonBase Current { get { return buttons[index]; } }
+            object System.Collections.IEnumerator.Current { get { return Current; } }
+            public bool MoveNext() { index++; return index < buttons.Count; }
+            public void Reset() { index = -1; }
+            public void Dispose() { }
+        }
     }
 
     public class EditorButtonEventArgs : EventArgs
@@ -211,7 +226,7 @@ namespace Infragistics.Win.UltraWinEditors
     }
 
     /// <summary>A text editor over a TextBox.</summary>
-    public class UltraTextEditor : EditorControlBase
+    public class UltraTextEditor : TextEditorControlBase
     {
         private readonly TextBox textBox = new TextBox { BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle };
         public UltraTextEditor()

@@ -15,6 +15,15 @@ namespace Remedy.Lib.Remedy
 	/// </summary>
 	public static class Manager
 	{
+		/// <summary>
+		/// Stand-in: would start the Remedy ticket services, which exchange tickets with the Remedy
+		/// server; that library is not part of this build, so this throws.
+		/// </summary>
+		public static void StartServices()
+		{
+			throw new Unique.Utilities.UniqueException("The Remedy ticket services are not part of this build.");
+		}
+
 		private static readonly XNamespace Wsdl = "http://schemas.xmlsoap.org/wsdl/";
 		private static readonly XNamespace Xsd = "http://www.w3.org/2001/XMLSchema";
 

@@ -37,7 +37,43 @@ Partial Public Class CAIRSDetailsFormBase
             DisplayMessage.ShowMessage("The current form has no data to export.", MsgBoxStyle.Information)
             Return Nothing
         End If
+        If ShouldShowExportSelectForm Then Return SelectExportObjects(lstExport)
         Return lstExport
+    End Function
+
+    ''' <summary>
+    ''' When set, an export first lets the user pick which of the form's export objects go out
+    ''' (forms with many grids set it).
+    ''' </summary>
+    Public Property ShouldShowExportSelectForm As Boolean
+
+    ''' <summary>
+    ''' Asks which export objects go out, listed by their captions and all picked at first. A single
+    ''' object is not asked about. Nothing when the user cancelled or picked none.
+    ''' </summary>
+    Private Function SelectExportObjects(ByVal lstExport As List(Of ExportableBaseObject)) As List(Of ExportableBaseObject)
+        If lstExport.Count < 2 Then Return lstExport
+        Using frm As New Form With {.Text = "Select the data to export", .FormBorderStyle = FormBorderStyle.SizableToolWindow, .StartPosition = FormStartPosition.CenterParent, .Size = New Size(360, 320), .ShowInTaskbar = False}
+            Dim lst As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True, .IntegralHeight = False}
+            For i As Integer = 0 To lstExport.Count - 1
+                lst.Items.Add(If(String.IsNullOrEmpty(lstExport(i).ExportCaption), "Data " & (i + 1).ToString, lstExport(i).ExportCaption), True)
+            Next
+            Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 36}
+            Dim cmdCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
+            Dim cmdOK As New Button With {.Text = "Export", .DialogResult = DialogResult.OK}
+            pnl.Controls.Add(cmdCancel)
+            pnl.Controls.Add(cmdOK)
+            frm.Controls.Add(lst)
+            frm.Controls.Add(pnl)
+            frm.AcceptButton = cmdOK
+            frm.CancelButton = cmdCancel
+            If frm.ShowDialog(Me) <> DialogResult.OK OrElse lst.CheckedIndices.Count = 0 Then Return Nothing
+            Dim lstPicked As New List(Of ExportableBaseObject)
+            For Each i As Integer In lst.CheckedIndices
+                lstPicked.Add(lstExport(i))
+            Next
+            Return lstPicked
+        End Using
     End Function
 
     ''' <summary>Exports the form's data, or its summary report when createSummaryReport.</summary>

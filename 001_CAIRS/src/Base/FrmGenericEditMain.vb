@@ -24,6 +24,13 @@ Partial Public Class FrmGenericEditMain
     Protected m_basicActions As ActionSetBase
     Protected m_deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate
     Protected WithEvents m_Toolbar As UltraToolbar
+
+    ''' <summary>The toolbars manager of the window's ribbon.</summary>
+    Public ReadOnly Property ToolBarManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+        Get
+            Return m_Toolbar?.UltraToolbarsManager1
+        End Get
+    End Property
     Protected WithEvents m_frmDetails As FrmGenericEditDetails
     Protected m_frmHistory As FrmGenericEditDetails
     Protected m_detailRecordGUID As Guid
@@ -347,6 +354,11 @@ Partial Public Class FrmGenericEditMain
     ''' <summary>Opens a new record.</summary>
     Public Overridable Function ShowAddNewForm() As Boolean
         Return ShowForm(Guid.Empty)
+    End Function
+
+    ''' <summary>Opens a new record of a parent record: parentFieldName names the field that takes the parent's key.</summary>
+    Public Overridable Function ShowAddNewForm(ByVal parentRecordGuid As Guid, ByVal parentFieldName As String) As Boolean
+        Return ShowForm(Guid.Empty, parentRecordGuid, parentFieldName)
     End Function
 
     Protected Overridable Function ShowForm_LoadData(ByVal detailRecordGuid As Guid, ByVal parentRecordGuid As Guid, ByVal parentFieldName As String, Optional ByVal allowEditParent As Boolean = False) As Boolean

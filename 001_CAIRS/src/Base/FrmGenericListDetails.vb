@@ -57,6 +57,13 @@ Public Class FrmGenericListDetails
 
     Public Property FormDisplayOption As Long
 
+    ''' <summary>
+    ''' When set, the list is not reloaded after a record added from it was saved (the host form
+    ''' reloads its lists itself); records edited from it still reload it.
+    ''' </summary>
+    Public Property SkipReloadOnNew As Boolean
+    Private m_editingNewRecord As Boolean
+
     ''' <summary>The parent record the list was loaded for.</summary>
     Public ReadOnly Property SearchGuid As Guid
         Get
@@ -273,11 +280,13 @@ Public Class FrmGenericListDetails
             Exit Sub
         End If
         Dim frm As FrmGenericEditMain = CreateNewEditForm()
+        m_editingNewRecord = True
         If frm IsNot Nothing Then frm.ShowAddNewForm()
     End Sub
 
     Protected Overridable Function EditRecord_DoEdit(ByVal recordGuid As Guid) As Boolean
         If recordGuid = Guid.Empty Then Return False
+        m_editingNewRecord = False
         Dim frm As FrmGenericEditMain = CreateNewEditForm()
         If frm Is Nothing Then Return False
         Return frm.ShowForm(recordGuid)
@@ -300,7 +309,7 @@ Public Class FrmGenericListDetails
     ''' <summary>An edit window opened from the list saved: the list reloads.</summary>
     Public Overridable Sub CloseCallBack()
         If Me.IsDisposed Then Exit Sub
-        ReloadData()
+        If Not (SkipReloadOnNew AndAlso m_editingNewRecord) Then ReloadData()
         If CloseCallBackDelegate IsNot Nothing Then CloseCallBackDelegate.Invoke()
     End Sub
 

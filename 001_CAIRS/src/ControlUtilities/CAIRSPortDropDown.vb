@@ -222,12 +222,12 @@ Namespace ControlUtilities
             ' The value is added to the drop-down before listeners are told and before the cell
             ' changes.
             AddSelectedValueToDropDown(e(PortAvailableBySwitchAndSite.Fields.PortGroupGUId.ToString), _
-                                                                    e(PortAvailableBySwitchAndSite.Fields.PortGroupText.ToString).ToString, _
+                                                                    e(PortAvailableBySwitchAndSite.Fields.Port_Name.ToString).ToString, _
                                                                     m_relatedGrid.DataSource)
             Try
 
                 'New Line to fire the event and let it handle whether the change was no nothing
-                RaiseEvent PortSelectionChanged(sender, New PortDropDetailsChangedEventArgs(e(PortAvailableBySwitchAndSite.Fields.PortGroupGUId.ToString), e(PortAvailableBySwitchAndSite.Fields.PortGroupText.ToString).ToString))
+                RaiseEvent PortSelectionChanged(sender, New PortDropDetailsChangedEventArgs(e(PortAvailableBySwitchAndSite.Fields.PortGroupGUId.ToString), e(PortAvailableBySwitchAndSite.Fields.Port_Name.ToString).ToString))
 
                 If Not m_cellToUpdate Is Nothing Then
                     m_cellToUpdate.SetValue(e(PortAvailableBySwitchAndSite.Fields.PortGroupGUId.ToString), True)

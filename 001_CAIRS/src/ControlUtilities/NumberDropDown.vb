@@ -209,9 +209,9 @@ Namespace ControlUtilities
                 ' Only editable columns whose key is one of these four fields get the number
                 ' picker. Every other column is left unchanged.
                 If c.CellActivation = Activation.NoEdit Then Continue While
-                If DirectoryLine.Fields.Number.ToString() <> c.Key AndAlso
-                   OfficeHuntGroupMember.Fields.HuntPattern.ToString() <> c.Key AndAlso
-                   OfficeHuntGroupMember.Fields.RemoteDirNumber.ToString() <> c.Key AndAlso
+                If DirectoryLine.Fields.NumberPlanListingGUID.ToString() <> c.Key AndAlso
+                   OfficeHuntGroupMember.Fields.Number.ToString() <> c.Key AndAlso
+                   OfficeHuntGroupMember.Fields.Forward_Number.ToString() <> c.Key AndAlso
                    Assignment.Fields.RemoteDirNumber.ToString() <> c.Key Then Continue While
                 c.EditorControl = Me.ultTextEditor
                 c.Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDown
@@ -244,8 +244,8 @@ Namespace ControlUtilities
         Public Event NumberSelectionChanged(ByVal sender As Object, ByVal e As NumberDropDetailsChangedEventArgs)
         Private Sub numberSelector_RowSelected(ByVal sender As Object, ByVal e As UniqueUltraGridRowSelectedEventArgs) Handles numberSelector.RowSelected
 
-            Dim selectedNumberGuid As Guid = CType(e(DirectoryNumber.Fields.Guid.ToString), Guid)
-            Dim number As String = e(DirectoryNumber.Fields.Number.ToString).ToString
+            Dim selectedNumberGuid As Guid = CType(e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.GUID.ToString), Guid)
+            Dim number As String = e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number.ToString).ToString
             Dim originalDataSource As Object = Me.m_relatedGrid.DataSource
             Dim dirLineGuid As Guid
             Dim takenDate As Nullable(Of Date) = ConvHelper.TryDate(e("Taken_Dt"))

@@ -24,6 +24,8 @@ Public Class Assignment
         Connection_Sequence
         Guid_CarrierGuid
         Install_Date
+        ' Named by the client's NumberDropDown (the remote directory number a number picker sets); nullable, session-8 ruling.
+        RemoteDirNumber
     End Enum
 #End Region
 
@@ -73,6 +75,8 @@ Public Class Assignment
         m_DbFields.Add(New DBField(TableName, Fields.Guid_CarrierGuid.ToString, False, GetType(Guid), , , , , , "The carrier of the assignment."))
         m_DbFields.Add(New DBField(TableName, Fields.Install_Date.ToString, False, GetType(DateTime), , , , , , "The install date of the assignment."))
 
+        ' Named by the client's NumberDropDown (the remote directory number a number picker sets); nullable, session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.RemoteDirNumber.ToString, False, GetType(Guid), p_fieldDescription:="The Remote Dir Number of the assignment (named by the client's set management)."))
         Return m_DbFields
     End Function
 

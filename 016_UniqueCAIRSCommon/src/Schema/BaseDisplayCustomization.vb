@@ -22,6 +22,8 @@ Public MustInherit Class BaseDisplayCustomization
         Position
         Column_Width
         Hidden_In_Search
+        ' Named by the client's ConfiguredSetDisplayCustomization (the column span of a field in the card view); nullable, session-8 ruling.
+        ColspanPosition
     End Enum
 
     ''' <summary>
@@ -88,6 +90,7 @@ Public MustInherit Class BaseDisplayCustomization
         RetVal.Add(New Utilities.DBField(TableOrViewName, Fields.Position.ToString, True, GetType(Integer), , , , , Utilities.DBField.SqlAggregateType.NotSet, "Determines the order a field will appear in a display.  Lower numbered items are closer to the top or left depending on whether the data is displayed in a standard grid or in a single record view."))
         RetVal.Add(New Utilities.DBField(TableOrViewName, Fields.Column_Width.ToString, False, GetType(Integer), 0, , , , Utilities.DBField.SqlAggregateType.NotSet, "Used to customize the width of columns."))
         RetVal.Add(New Utilities.DBField(TableOrViewName, Fields.Hidden_In_Search.ToString, False, GetType(Boolean), , , , , Utilities.DBField.SqlAggregateType.NotSet, "Determines whether or not a field is hidden in searches.  Hidden fields are not searched by the search all option."))
+        RetVal.Add(New Utilities.DBField(TableOrViewName, Fields.ColspanPosition.ToString, False, GetType(Integer), , , , , Utilities.DBField.SqlAggregateType.NotSet, "The column span position of the field in a card view (named by the client's set management)."))
 
         Return RetVal
     End Function

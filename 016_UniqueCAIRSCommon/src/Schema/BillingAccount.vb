@@ -61,6 +61,8 @@ Namespace Schema
             BillingAddressGUID
             CategoryGUID
             VoiceMessage
+            ' Named by the client's set management (ConfiguredSetDevice device fields); nullable, session-8 ruling.
+            DialoutCode
         End Enum
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -205,6 +207,8 @@ Namespace Schema
             m_DbFields.Add(New AppColumn(TableName, Fields.Created_Date.ToString, False, GetType(DateTime), 0, DbFieldDefault.notThisTypeWhenAddOrEdit, , , , "The date that this account was created."))
             m_DbFields.Add(New AppColumn(TableName, Fields.VoiceMessage.ToString, False, GetType(Boolean), 0, DbFieldDefault.False, , , , "Whether the account is billed for call charges (voice messaging)."))
 
+            ' Named by the client's set management (ConfiguredSetDevice device fields); nullable, session-8 ruling.
+            m_DbFields.Add(New DBField(TableName, Fields.DialoutCode.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Dialout Code of the billing account (named by the client's set management)."))
             Return m_DbFields
         End Function
 

@@ -20,6 +20,8 @@ Namespace Schema
                 Certified_Date
                 Certified_Note
                 BillingAccountGuid
+                CertifiedBy
+                BillerOrG2G
             End Enum
         End Class
     End Class

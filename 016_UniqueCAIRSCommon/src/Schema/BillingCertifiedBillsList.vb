@@ -119,6 +119,10 @@ Partial Public Class View
 			m_DbFields.Add(New Unique.Utilities.DBField(myCertified.TableName, myCertified.Fn(BillingCertifiedBills.Fields.Certified_Date), Fields.Certified_Date.ToString, GetType(System.DateTime)))
 			m_DbFields.Add(New Unique.Utilities.DBField(myCertified.TableName, myCertified.Fn(BillingCertifiedBills.Fields.Certification_Notes), Fields.Certified_Note.ToString, GetType(System.String)))
 			m_DbFields.Add(New Unique.Utilities.DBField(myAccount.TableName, myAccount.Fn(BillingAccount.Fields.GUID), Fields.BillingAccountGuid.ToString, GetType(System.Guid)))
+			' The subscriber who certified the bill (the certification's SubscriberGUID), by user name.
+			m_DbFields.Add(New Unique.Utilities.DBField(mySubscriber.TableName, mySubscriber.Fn(SubscriberMain.Fields.User_Name), Fields.CertifiedBy.ToString, GetType(System.String)))
+			' No table holds whether a biller or a G2G user certified; NULL.
+			m_DbFields.Add(New Unique.Utilities.DBField(String.Empty, "NULL", Fields.BillerOrG2G.ToString, GetType(System.String)))
 
 			Return m_DbFields
 		End Function

@@ -83,6 +83,8 @@ Partial Public Class BillingReportTemplate
 		' in CreateForeignKeyConstraints.
 		m_DbFields.Add(New DBField(TableName, AdditionalFields.BilledHistoryGUID.ToString, False, GetType(Guid), 0, , , , , "A reference to the specific bill to load the report for."))
 		m_DbFields.Add(New DBField(TableName, AdditionalFields.Portal_Generation_Option.ToString, False, GetType(Byte), 0, , , , , "Options for generating report to subscriber portal during the Deliver Bills process.", , DropdownExportFileType))
+		' Read by the 018 billing report; nullable, False when not set.
+		m_DbFields.Add(New DBField(TableName, AdditionalFields.IncludeUnofficialLines.ToString, False, GetType(Boolean), 0, DbFieldDefault.False, , , , "Determines whether or not unofficial lines are included in this report."))
 
 		Return m_DbFields
 
@@ -217,6 +219,7 @@ Partial Public Class BillingReportTemplate
         Mission_Funded
         BilledHistoryGUID
         Portal_Generation_Option
+        IncludeUnofficialLines
     End Enum
 End Class
 End Namespace

@@ -92,6 +92,9 @@ Namespace Schema
                 [Completion_Time]
                 [Due_Date]
                 [Zip_Code]
+                ' Named by 018 BillExecution's distribution list; no account column holds them.
+                [DeliverPreference_Folder]
+                [DeliveryPreference]
             End Enum
 
             Public ReadOnly Property Fn(ByVal whichField As Fields, Optional ByVal includeViewName As Boolean = False) As String
@@ -133,6 +136,8 @@ Namespace Schema
                 ' Registers Zip_Postal under the Zip_Code name for its field definition. The query
                 ' supplies the actual value.
                 m_DbFields.Add(adAddress(Address.Fields.Zip_Postal), Fields.Zip_Code.ToString)
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS TINYINT)", Fields.DeliverPreference_Folder.ToString, GetType(Byte)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS TINYINT)", Fields.DeliveryPreference.ToString, GetType(Byte)))
 
 
                 Return m_DbFields

@@ -50,6 +50,15 @@ Partial Public Class View
       Notes
       Imported_Foreign_Currency_One_Time_Cost
       Imported_Foreign_Currency_Recurring_Cost
+      ' Columns 018's BillExecution.CreateCommandRecurringChargesNotBilled names (no caller runs it).
+      MonthDateNumber
+      NextMonthStartingMonthDateNumber
+      NextBillingDate
+      IsLastMonthPartialAuto
+      BillingDateBasisPreference
+      MidMonthStartingPoint
+      BaseOnAccountingDayOrder
+      BillingAccountGUID
     End Enum
 #End Region
 
@@ -120,6 +129,16 @@ Partial Public Class View
       dbFields.Add(qs.schBillAssign(EquipmentServiceAssignedItem.Fields.Notes), AdditionalFields.Notes.ToString)
       dbFields.Add(qs.schBillAssign(EquipmentServiceAssignedItem.Fields.Imported_Foreign_Currency_One_Time_Cost), AdditionalFields.Imported_Foreign_Currency_One_Time_Cost.ToString)
       dbFields.Add(qs.schBillAssign(EquipmentServiceAssignedItem.Fields.Imported_Foreign_Currency_Recurring_Cost), AdditionalFields.Imported_Foreign_Currency_Recurring_Cost.ToString)
+
+      ' No table of the view's joins holds these; typed NULLs, like BilledAssignmentAccountGUID.
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", AdditionalFields.MonthDateNumber.ToString, GetType(Integer)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", AdditionalFields.NextMonthStartingMonthDateNumber.ToString, GetType(Integer)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS DATETIME)", AdditionalFields.NextBillingDate.ToString, GetType(DateTime)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS BIT)", AdditionalFields.IsLastMonthPartialAuto.ToString, GetType(Boolean)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS TINYINT)", AdditionalFields.BillingDateBasisPreference.ToString, GetType(Byte)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", AdditionalFields.MidMonthStartingPoint.ToString, GetType(Integer)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS BIT)", AdditionalFields.BaseOnAccountingDayOrder.ToString, GetType(Boolean)))
+      dbFields.Add(New DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", AdditionalFields.BillingAccountGUID.ToString, GetType(Guid)))
 
       Return dbFields
     End Function

@@ -319,6 +319,9 @@ Namespace Schema
             ' The options field is optional, up to 200 characters.
             m_DbFields.Add(New DBField(TableName, Fields.CPU_Options.ToString, False, GetType(String), 200, p_fieldDescription:="Provides options associted to the CPU"))
             m_DbFields.Add(New DBField(TableName, Fields.Pattern.ToString, False, GetType(String), 50, p_fieldDescription:="Number pattern of the member (018 CallPickUpGroupMember sorts members by it)"))
+            ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+            m_DbFields.Add(New DBField(TableName, Fields.Name1.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Name1 of the call pick-up group member (named by the client's set management)."))
+            m_DbFields.Add(New DBField(TableName, Fields.PickupNumber.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Pickup Number of the call pick-up group member (named by the client's set management)."))
             Return m_DbFields
 
         End Function
@@ -364,6 +367,9 @@ Namespace Schema
             SetButtonGUID
             CPU_Options
             Pattern
+            ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+            Name1
+            PickupNumber
         End Enum
 
 #End Region

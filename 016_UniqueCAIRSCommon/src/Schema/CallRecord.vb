@@ -530,6 +530,8 @@ Partial Public Class CallRecord
         CallingNumberCBC
         CalledNumberCBC
         CallDurationFormatted
+        ''' <summary>Names the CallRecordList column (the bill's Billed_Date) the 018 call export sorts on.</summary>
+        CallBilledDate
     End Enum
 End Class
 End Namespace

@@ -22,6 +22,17 @@ Namespace Schema
                 ClassOfServiceGUID
                 ClassOfRestrictionGUID
                 FlexiblySequencedWOPR
+                ' Columns of SetMain (all selected by GetFields) and the directory line's GUID, named by the client's set management.
+                LastScript
+                PhoneNumber1
+                PhoneNumber3
+                PhoneNumber4
+                LeaderEWSD_ControllerNumber
+                MemberEWSD_ControllerNumber
+                CxgrpLicence
+                RaxLicence
+                PendingScripts
+                DirectoryLineGUID
             End Enum
         End Class
     End Class

@@ -76,6 +76,9 @@ Namespace Schema
                     DBFields.Add(.Fld(DirectoryLineProperties.Fields.ClassOfRestrictionDataGUID))
                     DBFields.Add(.Fld(DirectoryLineProperties.Fields.DataLineClassCodeGUID))
                 End With
+                ' The directory line's own GUID, under the name the client reads (Fields.DirectoryLineGUID);
+                ' the loop below skips the line's GUID because SetMain's GUID already holds that name.
+                DBFields.AddWithoutRelationship(sch_DirectoryLine.Fld(DirectoryLine.Fields.GUID), Fields.DirectoryLineGUID.ToString)
                 ' After the explicit columns, each table's remaining fields are appended, skipping
                 ' any PermName already present. The first table to supply a name wins:
                 ' DirectoryLineProperties, then SetMain, then DirectoryLine. So a name present in

@@ -29,6 +29,13 @@ Namespace Schema
                 Elevation
                 Connection_Sequence
                 Include_In_911
+                ' Columns the client's set management names: CrossConnect's and the assignment's SetGUID.
+                FacilityID
+                Co
+                Rack
+                PortDirectoryNumber
+                DesignGuid
+                SetGUID
             End Enum
         End Class
     End Class

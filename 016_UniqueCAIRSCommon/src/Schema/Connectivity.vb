@@ -158,6 +158,14 @@ Partial Public Class View
       Dim IncludeIn911Field = New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Include_In_911), Fields.Include_In_911.ToString, GetType(Byte))
       IncludeIn911Field.DropdownManager = New DBField.EnumDropdownManagerClass(Of DTO.Table.CrossConnect.IncludeIn911Options)
       m_DbFields.Add(IncludeIn911Field)
+      ' Named by the client's set management (FrmConfSetDetailsNew): the cross-connect's facility
+      ' columns and the set of its assignment.
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.FacilityID), Fields.FacilityID.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Co), Fields.Co.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Rack), Fields.Rack.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.PortDirectoryNumber), Fields.PortDirectoryNumber.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.DesignGuid), Fields.DesignGuid.ToString)
+      m_DbFields.Add(assignmentSchema.DBFieldItem(Schema.Assignment.Fields.SetGUID), Fields.SetGUID.ToString)
       Return m_DbFields
 
     End Function

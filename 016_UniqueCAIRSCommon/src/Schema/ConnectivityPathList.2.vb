@@ -56,6 +56,9 @@ Partial Public Class View
       m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.CableNumberOrder), Fields.CableNumberOrder.ToString, GetType(Int32)))
       m_DbFields.Add(New DBField(connectionPathTest.TableName, connectionPathTest.Fn(ConnectionPath.Fields.ConnectionGroupGUID), Fields.ConnectionGroup.ToString, GetType(System.Guid), ConnectionGroup.GUIDRelationship))
       m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.TerminalGUID.ToString, GetType(Guid)))
+      ' Named by the client's set management (FrmConfSetDetailsNew): the path entry's level and product.
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.EntityLevel), Fields.EntityLevel.ToString, GetType(Int16)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.ProductName), Fields.ProductName.ToString, GetType(String)))
 
       Return m_DbFields
 
@@ -142,6 +145,9 @@ Partial Public Class View
         TerminalGUID
         CableNumberOrder
         ConnectionGroup
+        ' Columns of CrossPath the client's set management names.
+        EntityLevel
+        ProductName
     End Enum
 
     Protected m_DbFields As Unique.Utilities.DBFieldCollection

@@ -36,6 +36,9 @@ Namespace Schema
             CableNumberOrder
             PathEndGUID
             TerminalConnectionGUID
+		    ' Columns the client's set management (FrmConfSetDetailsNew connectivity path) names; nullable, session-8 ruling; ConnectivityPathList selects them.
+		    EntityLevel
+		    ProductName
 		End Enum
 
 #End Region
@@ -91,6 +94,9 @@ Namespace Schema
             objDbField.CustomDropDown = True
             m_DbFields.Add(objDbField)
 
+            ' Columns the client's set management (FrmConfSetDetailsNew connectivity path) names; nullable, session-8 ruling; ConnectivityPathList selects them.
+            m_DbFields.Add(New DBField(TableName, Fields.EntityLevel.ToString, False, GetType(Int16), p_fieldDescription:="The Entity Level of the cross path (named by the client's set management)."))
+            m_DbFields.Add(New DBField(TableName, Fields.ProductName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Product Name of the cross path (named by the client's set management)."))
             Return m_DbFields
         End Function
 

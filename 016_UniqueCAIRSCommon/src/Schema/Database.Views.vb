@@ -140,6 +140,7 @@ Namespace Schema
                 Port_Name
                 SwitchGuid
                 LongLabel
+                SiteGUID
             End Enum
             Public ReadOnly Property Fn(ByVal whichField As Fields) As String
                 Get
@@ -213,6 +214,11 @@ Namespace Schema
                                            GetType(Guid)))
                 ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
                 m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.LongLabel.ToString, GetType(String)))
+                ' The set's site, which the billing repair (018 BillExecution) copies onto the set's billed assignment.
+                m_DbFields.Add(New DBField(oSetMainView.TableName,
+                                           oSetMainView.Fn(SetMain.Fields.SiteGUID, False),
+                                           Fields.SiteGUID.ToString,
+                                           GetType(Guid)))
                 Return m_DbFields
             End Function
             ''' <summary>

@@ -178,6 +178,55 @@ Partial Public Class DirectoryLineProperties
         m_DbFields.Add(New DBField(TableName, Fields.ScheduleProfileGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The schedule profile of the line."))
         m_DbFields.Add(New DBField(TableName, Fields.SelectedAlertGroupGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.KeySetup, , , , "The selected alert group of the line."))
 
+        ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.AtUnits.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The At Units of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.TeN.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Te N of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Remarks.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The Remarks of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryNumberId.ToString, False, GetType(Guid), p_fieldDescription:="The Directory Number Id of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.AccountID.ToString, False, GetType(Guid), p_fieldDescription:="The Account ID of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.LineTypeDevice.ToString, False, GetType(Guid), p_fieldDescription:="The Line Type Device of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.LineTypeLine.ToString, False, GetType(Guid), p_fieldDescription:="The Line Type Line of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.LegType.ToString, False, GetType(Guid), p_fieldDescription:="The Leg Type of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.LineType.ToString, False, GetType(Guid), p_fieldDescription:="The Line Type of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.CallType.ToString, False, GetType(Guid), p_fieldDescription:="The Call Type of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.CallingPartyModifier.ToString, False, GetType(Guid), p_fieldDescription:="The Calling Party Modifier of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryLine_FK.ToString, False, GetType(Guid), p_fieldDescription:="The Directory Line FK of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SetMain_FK.ToString, False, GetType(Guid), p_fieldDescription:="The Set Main FK of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.CallPickupGroupMember_ActivatedLibrary.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Call Pickup Group Member Activated Library of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.TMNCOS.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The TMNCOS of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.TMNCOR.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The TMNCOR of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Location_ID.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Location ID of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Location_Name.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Location Name of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Standard_Set_Identification.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Standard Set Identification of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Intercom_Group_Guid.ToString, False, GetType(Guid), p_fieldDescription:="The Intercom Group Guid of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Intercom_Number.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Intercom Number of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Location_Extension.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Location Extension of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Class_Of_Service_Days_Active.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Class Of Service Days Active of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Class_Of_Service_1_Guid.ToString, False, GetType(Guid), p_fieldDescription:="The Class Of Service 1 Guid of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Class_Of_Service_2_Guid.ToString, False, GetType(Guid), p_fieldDescription:="The Class Of Service 2 Guid of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Class_Of_Service_3_Guid.ToString, False, GetType(Guid), p_fieldDescription:="The Class Of Service 3 Guid of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Primary_Directory_Number.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Primary Directory Number of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Directory_Name.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Directory Name of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Destination_Code.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Destination Code of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Access_Code.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Access Code of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Prefix_1.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Prefix 1 of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Prefix_2.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Prefix 2 of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Prefix_3.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Prefix 3 of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Night_Service_Extension.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Night Service Extension of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Interfaces.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Interfaces of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.InterfaceLicence5.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Interface Licence5 of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.ClassMark.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Class Mark of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MaleficCode.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Malefic Code of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.IsShortNumberCall.ToString, False, GetType(Boolean), p_fieldDescription:="The Is Short Number Call of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.DirectoryLinePropertyTypeGUID.ToString, False, GetType(Guid), p_fieldDescription:="The Directory Line Property Type GUID of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Name.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Name of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Extension.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Extension of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.ClassOfServiceDescription.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The Class Of Service Description of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.NACName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The NACName of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.NAC.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The NAC of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.CPG_.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The CPG  of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Bir.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Bir of the directory line properties (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Car.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Car of the directory line properties (named by the client's set management)."))
         Return m_DbFields
     End Function
     ''' <summary>
@@ -405,6 +454,55 @@ Partial Public Class DirectoryLineProperties
         RoutingDestination
         ScheduleProfileGUID
         SelectedAlertGroupGUID
+        ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+        AtUnits
+        TeN
+        Remarks
+        DirectoryNumberId
+        AccountID
+        LineTypeDevice
+        LineTypeLine
+        LegType
+        LineType
+        CallType
+        CallingPartyModifier
+        DirectoryLine_FK
+        SetMain_FK
+        CallPickupGroupMember_ActivatedLibrary
+        TMNCOS
+        TMNCOR
+        Location_ID
+        Location_Name
+        Standard_Set_Identification
+        Intercom_Group_Guid
+        Intercom_Number
+        Location_Extension
+        Class_Of_Service_Days_Active
+        Class_Of_Service_1_Guid
+        Class_Of_Service_2_Guid
+        Class_Of_Service_3_Guid
+        Primary_Directory_Number
+        Directory_Name
+        Destination_Code
+        Access_Code
+        Prefix_1
+        Prefix_2
+        Prefix_3
+        Night_Service_Extension
+        Interfaces
+        InterfaceLicence5
+        ClassMark
+        MaleficCode
+        IsShortNumberCall
+        DirectoryLinePropertyTypeGUID
+        Name
+        Extension
+        ClassOfServiceDescription
+        NACName
+        NAC
+        CPG_
+        Bir
+        Car
     End Enum
 
 #Region "properties"

@@ -40,6 +40,24 @@ Namespace Schema
       ' Channel defaults to zero, not null, so rows that never set a channel all carry 0 in the
       ' four-column unique key. Two such rows with the same set, number and type collide.
       m_DbFields.Add(New DBField(Me.TableName, Fields.Button_Channel.ToString, True, GetType(Byte), 0, DbFieldDefault.Zero, p_fieldDescription:="Provides the Button Channel for ISDN numbers."))
+      ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+      m_DbFields.Add(New DBField(TableName, Fields.Appearance.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Appearance of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.Applications.ToString, False, GetType(Guid), p_fieldDescription:="The Applications of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.ApplicationsGUID.ToString, False, GetType(Guid), p_fieldDescription:="The Applications GUID of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.DefaultApplications.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The Default Applications of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.ButtonText.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Button Text of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.ButtonLabel.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Button Label of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.AssociatedSetGroupButtonGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Associated Set Group Button Guid of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.BUTTON_NAME.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The BUTTON NAME of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.BUTTON_NUMBER_DISPLAY.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The BUTTON NUMBER DISPLAY of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.Blank.ToString, False, GetType(Boolean), p_fieldDescription:="The Blank of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.IsDefault.ToString, False, GetType(Boolean), p_fieldDescription:="The Is Default of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.CalledFaceplateGUID.ToString, False, GetType(Guid), p_fieldDescription:="The Called Faceplate GUID of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.ParentButtonType.ToString, False, GetType(Byte), p_fieldDescription:="The Parent Button Type of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.PrimaryButtonGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Primary Button Guid of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.SetButtonFeatureGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Set Button Feature Guid of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.SetGroupPrimaryDirectoryLinePropertyGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Set Group Primary Directory Line Property Guid of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.SwitchButton.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Switch Button of the set button (named by the client's set management)."))
       Return m_DbFields
     End Function
 
@@ -192,6 +210,22 @@ Namespace Schema
           _Button
           _Port
           Program_Key_Type_
+          ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+          Appearance
+          Applications
+          ApplicationsGUID
+          DefaultApplications
+          AssociatedSetGroupButtonGuid
+          BUTTON_NAME
+          BUTTON_NUMBER_DISPLAY
+          Blank
+          IsDefault
+          CalledFaceplateGUID
+          ParentButtonType
+          PrimaryButtonGuid
+          SetButtonFeatureGuid
+          SetGroupPrimaryDirectoryLinePropertyGuid
+          SwitchButton
       End Enum
   End Class
 

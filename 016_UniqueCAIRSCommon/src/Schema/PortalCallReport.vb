@@ -215,6 +215,28 @@ Namespace Schema
                 m_DbFields.Add(schOrg(Table.OrgData.Fields.Organization_Path), Fields.Organization_Path.ToString)
                 m_DbFields.Add(schCallRecord(Table.CallRecord.Fields.Is_Priced), Fields.Is_Priced.ToString)
 
+                ' Bill export columns. The billed charge is the charge detail's cost (NULL while the
+                ' call is unbilled); the total fee is the same charge as Cost; the billable account
+                ' is the bill the call belongs to; the device time is the call length in seconds.
+                m_DbFields.Add(New DBField(schDetailHistory.TableName, schDetailHistory.Fn(Table.BilledAssignmentCallChargeDetail.Fields.Cost), Fields.CallChargeBilled.ToString, GetType(Decimal)))
+                Dim totalFeeField As New DBField(String.Empty, GetNonMissionFundedFieldDef(schTofS, schCallRecord, schBAC, schDetailHistory), Fields.CallTotalFee.ToString, GetType(Decimal))
+                totalFeeField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(totalFeeField)
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.BilledHistoryGUID), Fields.BillableAccount.ToString, GetType(Guid)))
+                m_DbFields.Add(schBilledHistory(Table.BilledHistory.Fields.Billed_Date), Fields.CallBilledDate.ToString)
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.Call_Duration), Fields.CallDeviceTimeInSeconds.ToString, schCallRecord(Table.CallRecord.Fields.Call_Duration).DataType))
+                ' No table of the schema holds these; they stay NULL.
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.DispatchTime.ToString, GetType(DateTime)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.ResponseTime.ToString, GetType(DateTime)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CallDeviceId.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.TripFrom.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.TripTo.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.MissionCode.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.WorkOrderNumber.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.VehicleLog.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.NetAccountPlanCost.ToString, GetType(Decimal)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.NetAccountSurcharge.ToString, GetType(Decimal)))
+
                 Return m_DbFields
             End Function
 

@@ -123,6 +123,11 @@ Partial Public Class ReportConfigurationMain
     Public Enum SystemCategory As Byte
         Finance = 0
         Workforce = 1
+        ' Categories of the bill delivery's alternate reports (018 BillExecution), next free values.
+        BillsOfficial = 2
+        BillsUnOfficial = 3
+        AccountSummaryByDeptAndExtOfficial = 4
+        AccountSummaryByDeptAndExtUnOfficial = 5
     End Enum
 
     ''' <summary>

@@ -183,6 +183,15 @@ Partial Public Class SetMain
         m_DbFields.Add(New DBField(TableName, Fields.PortGUIDActive.ToString, False, GetType(Guid), , , , , , "The active port of the set."))
         m_DbFields.Add(New DBField(TableName, Fields.VoiceMailPilotNumber.ToString, False, GetType(String), 40, , , , , "The voice mail pilot number of the set."))
 
+        ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.LastScript.ToString, False, GetType(String), p_fieldDescription:="The Last Script of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.PhoneNumber1.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Phone Number1 of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.PhoneNumber3.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Phone Number3 of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.PhoneNumber4.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Phone Number4 of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.LeaderEWSD_ControllerNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Leader EWSD Controller Number of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MemberEWSD_ControllerNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Member EWSD Controller Number of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.CxgrpLicence.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Cxgrp Licence of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.RaxLicence.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Rax Licence of the set (named by the client's set management)."))
         Return m_DbFields
     End Function
 
@@ -1263,6 +1272,15 @@ Partial Public Class SetMain
         PagingGroupGUID
         PortGUIDActive
         VoiceMailPilotNumber
+        ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
+        LastScript
+        PhoneNumber1
+        PhoneNumber3
+        PhoneNumber4
+        LeaderEWSD_ControllerNumber
+        MemberEWSD_ControllerNumber
+        CxgrpLicence
+        RaxLicence
     End Enum
 End Class
 

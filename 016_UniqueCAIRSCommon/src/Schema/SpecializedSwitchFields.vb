@@ -69,6 +69,17 @@ Namespace Schema
 			AnalogIntercom
 			AnalogIntercomAddress
 
+		    ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+		    AddParameter
+		    DeleteParameter
+		    Button
+		    DirectoryLine
+		    DirectoryLineGUID
+		    FEATURE_NUMBERS
+		    Features
+		    PartyLineNumber
+		    SwitchLineType
+		    TypeGuid
 		End Enum
 #End Region
 
@@ -233,6 +244,17 @@ Namespace Schema
 									  25 _
 											 ))
 
+			' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.AddParameter.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The Add Parameter of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.DeleteParameter.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The Delete Parameter of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.Button.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Button of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.DirectoryLine.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Directory Line of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.DirectoryLineGUID.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Directory Line GUID of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.FEATURE_NUMBERS.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The FEATURE NUMBERS of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.Features.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The Features of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.PartyLineNumber.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Party Line Number of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.SwitchLineType.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Switch Line Type of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.TypeGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Type Guid of the switch-specific fields (named by the client's set management)."))
 			Return m_DbFields
 
 		End Function

@@ -42,6 +42,9 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.ContextDependant, Switch.SwitchGUIDRelationship, , , "Identifies the Switch."))
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.DirectoryLineGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.ContextDependant, , , , ""))
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.Description.ToString, Nothing, GetType(System.String), , Utilities.DbFieldDefault.ContextDependant, , , , ""))
+            ' Columns the client's SpeedDialGroupManagment names (the set and the button the group belongs to); nullable, session-8 ruling.
+            m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.DevGuidFK.ToString, False, GetType(Guid), p_fieldDescription:="The Dev Guid FK of the speed dial group (named by the client's set management)."))
+            m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.MapButtonFK.ToString, False, GetType(Guid), p_fieldDescription:="The Map Button FK of the speed dial group (named by the client's set management)."))
             Return m_DbFields
         End Function
 
@@ -143,6 +146,9 @@ Namespace Schema
             SwitchGUID
             DirectoryLineGUID
             Description
+            ' Columns the client's SpeedDialGroupManagment names (the set and the button the group belongs to); nullable, session-8 ruling.
+            DevGuidFK
+            MapButtonFK
         End Enum
     End Class
 End Namespace

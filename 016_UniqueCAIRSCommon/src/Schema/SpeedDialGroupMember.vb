@@ -42,6 +42,8 @@ Namespace Schema
             ' Number is required text of up to 50 characters. It is stored as a string, so digits
             ' keep their exact form.
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.Number.ToString, True, GetType(System.String), 50, Utilities.DbFieldDefault.ContextDependant, , , , ""))
+            ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.RequestId.ToString, False, GetType(Guid), p_fieldDescription:="The Request Id of the speed dial group member (named by the client's set management)."))
             Return m_DbFields
         End Function
 
@@ -120,6 +122,8 @@ Namespace Schema
             SpeedDialGroupGUID
             Position
             Number
+            ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+            RequestId
         End Enum
 
     End Class

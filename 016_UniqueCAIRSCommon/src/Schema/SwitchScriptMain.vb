@@ -86,6 +86,8 @@ Namespace Schema
             ' Set for scripts that run after the other scripts of a change; an added row picks only scripts without it.
             m_DbFields.Add(New DBField(TableName, Fields.AddAtEnd.ToString(), False, GetType(Boolean), 0, DbFieldDefault.User, Nothing, Nothing, Nothing, "Runs the script after the other scripts of the change.", False, Nothing, False, Nothing, Nothing))
 
+            ' MOPCodeName (named by the client's ConfiguredSetDevice, which removes the scripts whose MOP code name holds the primary key code); nullable, session-8 ruling.
+            m_DbFields.Add(New DBField(TableName, Fields.MOPCodeName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The MOPCode Name of the switch script (named by the client's set management)."))
             Return m_DbFields
         End Function
 
@@ -258,5 +260,14 @@ Namespace Schema
             UID
             AddAtEnd
         End Enum
+
+        ''' <summary>
+        ''' Codes a script's MOPCodeName holds. PrimaryKey marks the scripts written for the set's
+        ''' primary key (its primary number button); the client removes those when the set's switch
+        ''' unit and category both change.
+        ''' </summary>
+        Public NotInheritable Class MOPCodeNames
+            Public Const PrimaryKey As String = "PrimaryKey"
+        End Class
     End Class
 End Namespace

@@ -25,6 +25,13 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         InSync
         PilotDirHuntGroupMemberGUID
         PrimaryDirectoryLineGUID
+        ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+        ForwardNoAnswerDelay
+        ForwardNoAnswerPilot
+        MLHGExtension
+        OfficeHuntGroupPilot
+        SwitchHuntGroupFastName
+        SwitchPilotNumber
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -71,6 +78,13 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         m_DbFields.Add(New DBField(TableName, Fields.PilotDirHuntGroupMemberGUID.ToString, False, GetType(Guid), , , , , , "The pilot member of the hunt group."))
         m_DbFields.Add(New DBField(TableName, Fields.PrimaryDirectoryLineGUID.ToString, False, GetType(Guid), , , , , , "The primary directory line of the hunt group."))
 
+        ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.ForwardNoAnswerDelay.ToString, False, GetType(Int16), p_fieldDescription:="The Forward No Answer Delay of the switch hunt group (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.ForwardNoAnswerPilot.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Forward No Answer Pilot of the switch hunt group (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MLHGExtension.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The MLHGExtension of the switch hunt group (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.OfficeHuntGroupPilot.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Office Hunt Group Pilot of the switch hunt group (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchHuntGroupFastName.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Switch Hunt Group Fast Name of the switch hunt group (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SwitchPilotNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Switch Pilot Number of the switch hunt group (named by the client's set management)."))
         Return m_DbFields
     End Function
 
@@ -161,6 +175,8 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         Position
         DirectoryLineGUID
         DirectoryUIDGUID
+        ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+        SetButtonGUID
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -196,6 +212,8 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, True, GetType(Integer), , DbFieldDefault.Blank, p_fieldDescription:="Provides the Position of the selected Hunt Group Member."))
         m_DbFields.Add(New DBField(TableName, Fields.DirectoryLineGUID.ToString, False, GetType(Guid), , , , , , "The directory line of the member."))
         m_DbFields.Add(New DBField(TableName, Fields.DirectoryUIDGUID.ToString, False, GetType(Guid), , , , , , "The directory UID of the member."))
+        ' Columns the client's set management (001 ConfiguredSet*, MultilineHuntManagement, ConfiguredSetEWSDSpeedDialGroup ...) names; nullable, added under the session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.SetButtonGUID.ToString, False, GetType(Guid), p_fieldDescription:="The Set Button GUID of the switch hunt group member (named by the client's set management)."))
         Return m_DbFields
     End Function
 

@@ -59,6 +59,9 @@ Partial Public Class View
             ConnectionPathGroupGUID
             Connection_Multiple_GUID
             Connection_Names
+            ' Named by the frame block list's search (018 TerminalConnectionPath); no table holds a
+            ' vertical side, so the view selects NULL for it.
+            VERTICALSIDEFN
         End Enum
         ''' <summary>
         ''' Builds the field list and stores it in m_DbFields as well as returning it. Each alias is
@@ -97,6 +100,8 @@ Partial Public Class View
             m_DbFields.Add(New DBField(ConnectionMultipleObj.TableName, ConnectionMultipleObj.Fn(ConnectionMultiple.Fields.TerminalGUID), TerminalFrameUsage.Fields.TerminalGUID.ToString, GetType(Guid), Nothing, DBField.SqlAggregateType.GroupBy))
             m_DbFields.Add(New DBField(ConnectionGroupObj.TableName, ConnectionGroupObj.Fn(ConnectionGroup.Fields.GUID), TerminalFrameUsage.Fields.ConnectionGUID.ToString, GetType(Guid), Nothing, DBField.SqlAggregateType.GroupBy))
             m_DbFields.Add(New DBField(TerminalObj.TableName, TerminalObj.Fn(Terminal.Fields.BuildingGUID), TerminalFrameUsage.Fields.BuildingGUID.ToString, GetType(Guid), Nothing, DBField.SqlAggregateType.GroupBy))
+            ' A constant, so it is left out of the GROUP BY.
+            m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS NVARCHAR(50))", TerminalFrameUsage.Fields.VERTICALSIDEFN.ToString, GetType(String)))
             Return m_DbFields
         End Function
         Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField

@@ -126,6 +126,25 @@ Namespace Schema
                 BILLABLE_ITEM_NAME
                 BILLABLE_COST_TYPE_NAME
                 BILLABLE_ITEM_GUID
+                ''' <summary>
+                ''' The billable cost's part name, which the assignment screens show as its unit.
+                ''' </summary>
+                BILLABLE_COST_UNIT_OF_MEASURE
+                ''' <summary>
+                ''' Working columns of the package-to-assignment screens (the original vendor media
+                ''' import file, the system assignment type, the contract and configuration lines,
+                ''' the sample and selection flags, the selected dropdown entry and the item's
+                ''' inventory policy). No joined table holds them, so the view gives NULL; the
+                ''' rows a screen adds fill them.
+                ''' </summary>
+                OriginalImportVendorMediaFileGUID
+                SystemAssignmentType
+                ContractLineGuid
+                ConfigLineGuid
+                sampleContractLineItem
+                ItemSelected
+                cmbItemSelected
+                InvPolicy_Item
             End Enum
 
             ''' <summary>
@@ -339,6 +358,16 @@ Namespace Schema
                 dbFields.Add(objEquipmentServiceType(EquipmentServiceType.Fields.Equipment_Or_Service_Type), AdditionalFields.BILLABLE_COST_TYPE_NAME.ToString, DBField.SqlAggregateType.None, Nothing)
                 ' The item row's GUID under the name the assignment screens use (as PartNameGUID repeats the main GUID above).
                 dbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.GUID), AdditionalFields.BILLABLE_ITEM_GUID.ToString, DBField.SqlAggregateType.None, Nothing)
+                dbFields.Add(objEquipmentServiceMain(EquipmentServiceMain.Fields.Part_Name), AdditionalFields.BILLABLE_COST_UNIT_OF_MEASURE.ToString, DBField.SqlAggregateType.None, Nothing)
+                ' Working columns no joined table holds: NULL in the view.
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", AdditionalFields.OriginalImportVendorMediaFileGUID.ToString, GetType(Guid)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", AdditionalFields.SystemAssignmentType.ToString, GetType(Guid)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", AdditionalFields.ContractLineGuid.ToString, GetType(Guid)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", AdditionalFields.ConfigLineGuid.ToString, GetType(Guid)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS BIT)", AdditionalFields.sampleContractLineItem.ToString, GetType(Boolean)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS BIT)", AdditionalFields.ItemSelected.ToString, GetType(Boolean)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", AdditionalFields.cmbItemSelected.ToString, GetType(Integer)))
+                dbFields.Add(New DBField(String.Empty, "CAST(NULL AS TINYINT)", AdditionalFields.InvPolicy_Item.ToString, GetType(Byte)))
                 Return dbFields
             End Function
 

@@ -313,6 +313,22 @@ Partial Public Class View
             Bill_To_Date
             Organization_Path
             Is_Priced
+            ' Columns the bill exports of 018 (BillExecution/BillExportManager/TabDelimitedCallRecordExport) read.
+            CallChargeBilled
+            CallTotalFee
+            BillableAccount
+            CallBilledDate
+            CallDeviceTimeInSeconds
+            DispatchTime
+            ResponseTime
+            CallDeviceId
+            TripFrom
+            TripTo
+            MissionCode
+            WorkOrderNumber
+            VehicleLog
+            NetAccountPlanCost
+            NetAccountSurcharge
         End Enum
         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties

@@ -16,6 +16,7 @@ Namespace Schema
                 Recurring_Cost
                 PartNameGUID
                 SiteGUID
+                Configuration_Package_Items_Guid
             End Enum
         End Class
     End Class
@@ -39,6 +40,8 @@ Namespace Schema
                 Equipment_Name
                 Part_Name
                 PackageGUID
+                Service_Cost_GUID
+                Package_Billable_Item_Guid
             End Enum
         End Class
     End Class
@@ -51,6 +54,8 @@ Namespace Schema
                 GUID
                 Serial_Number
                 PackageGUID
+                Equipment_Service_Main_GUID
+                Entity_Name
             End Enum
         End Class
     End Class

@@ -398,6 +398,11 @@ Namespace Schema
                 SCH.Relationship = Site.GUIDRelationship(Nothing, False)
                 m_DbFields.Add(SCH)
 
+                'the package item's own GUID under the name the package item screens use. It has no
+                'table name, so the select clause (which leaves out the package item table's fields,
+                'added through .*) keeps it.
+                m_DbFields.Add(New DBField(String.Empty, schPkgItems.Fn(ConfigurationPackageItems.Fields.GUID, True), View.ConfigurationPackageItemList.AdditionalFields.Configuration_Package_Items_Guid.ToString, GetType(System.Guid)))
+
                 Return m_DbFields
 
             End Function
@@ -558,6 +563,16 @@ Namespace Schema
                                            View.PackageBillableCostDropdown.Fields.PackageGUID.ToString, GetType(System.Guid), Site.GUIDRelationship(Nothing, False), _
                                            DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 
+                'the package item's inventory item (its service cost) and the package item itself, which
+                'key the dropdown rows
+                m_DbFields.Add(New DBField(schPkgItem.TableName, schPkgItem.Fn(ConfigurationPackageItems.Fields.EquipmentServiceItemGUID, False), _
+                                           View.PackageBillableCostDropdown.Fields.Service_Cost_GUID.ToString, GetType(System.Guid), _
+                                           Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
+
+                m_DbFields.Add(New DBField(schPkgItem.TableName, schPkgItem.Fn(ConfigurationPackageItems.Fields.GUID, False), _
+                                           View.PackageBillableCostDropdown.Fields.Package_Billable_Item_Guid.ToString, GetType(System.Guid), _
+                                           Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
+
                 Return m_DbFields
             End Function
 
@@ -675,6 +690,9 @@ Namespace Schema
                 m_DbFields.Add(schEqpSItem.DBFieldItem(EquipmentServiceItem.Fields.GUID), View.PackageBillableItemDropdown.Fields.GUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 m_DbFields.Add(schEqpSItem.DBFieldItem(EquipmentServiceItem.Fields.Serial_Number), View.PackageBillableItemDropdown.Fields.Serial_Number.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
                 m_DbFields.Add(schPkgItem.DBFieldItem(ConfigurationPackageItems.Fields.PackageGUID), View.PackageBillableItemDropdown.Fields.PackageGUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
+                'the item's billable cost (main) and the item's identifier, the key and text of the dropdown
+                m_DbFields.Add(schEqpSItem.DBFieldItem(EquipmentServiceItem.Fields.EquipmentServiceMainGUID), View.PackageBillableItemDropdown.Fields.Equipment_Service_Main_GUID.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
+                m_DbFields.Add(schEqpSItem.DBFieldItem(EquipmentServiceItem.Fields.Equipment_or_Service_ID), View.PackageBillableItemDropdown.Fields.Entity_Name.ToString, DBField.SqlAggregateType.None, Nothing, Nothing)
 
                 Return m_DbFields
             End Function

@@ -34,6 +34,7 @@ Namespace Schema
                 Work_Order_Description
                 AS5300PhoneGUID
                 CiscoPhoneGUID
+                DateEntered
             End Enum
         End Class
     End Class

@@ -336,6 +336,9 @@ Namespace Schema
                 m_DbFields.Add(q.Order(WorkOrderMain.Fields.Description), Fields.Work_Order_Description.ToString, Nothing, Nothing, Nothing)
                 m_DbFields.Add(q.WorkPackage(WorkPackage.Fields.AS5300PhoneGUID), Fields.AS5300PhoneGUID.ToString, Nothing, Nothing, Nothing)
                 m_DbFields.Add(q.WorkPackage(WorkPackage.Fields.CiscoPhoneGUID), Fields.CiscoPhoneGUID.ToString, Nothing, Nothing, Nothing)
+                ' The date a package was entered, the project package list's sort column: no table
+                ' of the view holds it, so it is NULL.
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS DATETIME)", Fields.DateEntered.ToString, GetType(DateTime)))
                 Return m_DbFields
             End Function
 

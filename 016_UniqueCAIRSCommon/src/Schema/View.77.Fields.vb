@@ -22,6 +22,7 @@ Namespace Schema
                 Account_Type
                 Is_Certified
                 Site
+                Category
             End Enum
         End Class
     End Class
@@ -92,6 +93,7 @@ Namespace Schema
                 Total_Recurring_Charge
                 Total_Call_Charge
                 Total_Adjustment_Charge
+                BillCompleted
             End Enum
         End Class
     End Class

@@ -334,6 +334,9 @@ Namespace Schema
           SbSqlString.Append(SQLLeftOuterJoin(account.TableName, account.Fn(BillingAccount.Fields.GUID), accountSubscriberAssoc.TableName, accountSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.BillingAccountGUID)))
           'Join with subscribers
           SbSqlString.Append(SQLLeftOuterJoin(accountSubscriberAssoc.TableName, accountSubscriberAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID), subscribers.ViewName, subscribers.Fn(SubscriberMainView.Fields.GUID)))
+          ' The account's category (left join: an account without one keeps its rows).
+          Dim accountCategory As New BillingAccountCategory
+          SbSqlString.Append(SQLLeftOuterJoin(account.TableName, account.Fn(BillingAccount.Fields.CategoryGUID), accountCategory.TableName, accountCategory.Fn(BillingAccountCategory.Fields.GUID)))
 
           Return SbSqlString.ToString()
         End Get
@@ -385,6 +388,7 @@ Namespace Schema
         GridFields.Add(billingFields.CreateIsCertifiedField(billingCertifyAssoc), PortalBalanceCombinedDetail.AdditionalFields.Is_Certified.ToString())
         'Add Site field from subscriber_main view
         GridFields.Add(subscribers.ViewFieldItem(SubscriberMainView.Fields.Site), PortalBalanceCombinedDetail.AdditionalFields.Site.ToString)
+        GridFields.Add(New BillingAccountCategory().DBFieldItem(BillingAccountCategory.Fields.Category), PortalBalanceCombinedDetail.AdditionalFields.Category.ToString)
 
         Return GridFields
 
@@ -542,6 +546,8 @@ Namespace Schema
         m_DbFields.Add(portalDetail.ViewFieldItem(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), PortalConsolidatedCharges.Fields.Total_Recurring_Charge.ToString())
         m_DbFields.Add(portalDetail.ViewFieldItem(BilledHistory.Fields.Non_Mission_Funded_Call_Charge), PortalConsolidatedCharges.Fields.Total_Call_Charge.ToString())
         m_DbFields.Add(portalDetail.ViewFieldItem(BilledHistory.Fields.Adjustment_Charge), PortalConsolidatedCharges.Fields.Total_Adjustment_Charge.ToString())
+        ' The day the bill run completed the bill (BilledHistory.Billed_Date); the summary-by-date list filters on it.
+        m_DbFields.Add(portalDetail.ViewFieldItem(BilledHistory.Fields.Billed_Date), PortalConsolidatedCharges.Fields.BillCompleted.ToString())
 
         Return m_DbFields
 

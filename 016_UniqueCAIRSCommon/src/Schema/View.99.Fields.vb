@@ -25,6 +25,13 @@ Namespace Schema
                 Pin_Number
                 Working
                 Reserved
+                ' The order columns 018 TerminalConnectionPath sorts and copies by; no table holds
+                ' them (ConnectionMultiple names them only in its Fields enum), so the view
+                ' selects NULL for them.
+                ApparanceOrder
+                PairOrder
+                ConnSeqOrder
+                RelSeqOrder
             End Enum
         End Class
     End Class

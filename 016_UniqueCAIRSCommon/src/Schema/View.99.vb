@@ -198,6 +198,10 @@ Namespace Schema
                 m_DbFields.Add(New DBField(schConnectionMultiple.TableName, schConnectionMultiple.Fn(ConnectionMultiple.Fields.Pin_Number), TerminalAppearanceList.Fields.Pin_Number.ToString, GetType(Int16)))
                 m_DbFields.Add(New DBField(schConnectionPath.TableName, schConnectionPath.Fn(ConnectionPath.Fields.Working), TerminalAppearanceList.Fields.Working.ToString, GetType(Boolean)))
                 m_DbFields.Add(New DBField(schConnectionPath.TableName, schConnectionPath.Fn(ConnectionPath.Fields.Reserved), TerminalAppearanceList.Fields.Reserved.ToString, GetType(Boolean)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.ApparanceOrder.ToString, GetType(Int32)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.PairOrder.ToString, GetType(Int32)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.ConnSeqOrder.ToString, GetType(Int32)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.RelSeqOrder.ToString, GetType(Int32)))
 
                 Return m_DbFields
             End Function

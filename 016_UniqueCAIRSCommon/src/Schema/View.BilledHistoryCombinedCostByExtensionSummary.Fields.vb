@@ -16,6 +16,9 @@ Namespace Schema
                 Total_Mission_Funded_One_Time_Charges
                 Total_Mission_Funded_Recurring_Charges
                 Total_Mission_Funded_Call_Charges
+                ' Columns of the 018 number/circuit summary export (BillExportManager.2.vb); no source column.
+                Mission_Address
+                Telecom_Item_Type
             End Enum
         End Class
     End Class

@@ -77,6 +77,9 @@ Partial Public Class View
             m_DbFields.Add(schCostDetail.ViewFieldItem(BilledHistoryCombinedCostByExtensionDetail.Fields.Mission_Funded_One_Time_Charge), Fields.Total_Mission_Funded_One_Time_Charges.ToString, DBField.SqlAggregateType.Sum)
             m_DbFields.Add(schCostDetail.ViewFieldItem(BilledHistoryCombinedCostByExtensionDetail.Fields.Mission_Funded_Recurring_Charge), Fields.Total_Mission_Funded_Recurring_Charges.ToString, DBField.SqlAggregateType.Sum)
             m_DbFields.Add(schCostDetail.ViewFieldItem(BilledHistoryCombinedCostByExtensionDetail.Fields.Mission_Funded_Call_Charge), Fields.Total_Mission_Funded_Call_Charges.ToString, DBField.SqlAggregateType.Sum)
+            ' No table holds these export columns; typed NULLs under MAX keep the GROUP BY valid.
+            m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS NVARCHAR(255))", Fields.Mission_Address.ToString, GetType(String)), Fields.Mission_Address.ToString, DBField.SqlAggregateType.Max)
+            m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS NVARCHAR(255))", Fields.Telecom_Item_Type.ToString, GetType(String)), Fields.Telecom_Item_Type.ToString, DBField.SqlAggregateType.Max)
 
             Return m_DbFields
         End Function

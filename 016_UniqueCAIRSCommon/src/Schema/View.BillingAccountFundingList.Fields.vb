@@ -28,6 +28,21 @@ Namespace Schema
                 Payment_Method
                 Fiscal_Year
                 Note
+                ' Columns of the 018 payment export (BillExportManager.ExportPaymentsToXLSX).
+                AgencyName
+                CompetitionType
+                CompetitionLongDescription
+                AgencyAcctNumber
+                DoFundable
+                PaymentNumber
+                PaymentAmount
+                PaymentRate
+                PaymentText
+                IsTotalPayment
+                FundingAccount
+                AccountCC
+                UserCC
+                EffectiveDate
             End Enum
         End Class
     End Class

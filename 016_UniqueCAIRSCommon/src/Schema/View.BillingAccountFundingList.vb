@@ -163,6 +163,23 @@ Namespace Schema
 
                 m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Note), Fields.Note.ToString, GetType(String)))
 
+                ' Payment export columns: the receipt number, submitted amount, note, received date
+                ' and account number under the export's names; the rest has no source column (NULL).
+                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Receipt_Number), Fields.PaymentNumber.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Amount_Submitted), Fields.PaymentAmount.ToString, GetType(Decimal)))
+                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Note), Fields.PaymentText.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Received_Date), Fields.EffectiveDate.ToString, GetType(DateTime)))
+                m_DbFields.Add(New DBField(myBillingAccount.TableName, myBillingAccount.Fn(BillingAccount.Fields.Account_Number), Fields.FundingAccount.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.AgencyName.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CompetitionType.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CompetitionLongDescription.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.AgencyAcctNumber.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.DoFundable.ToString, GetType(Boolean)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.PaymentRate.ToString, GetType(Decimal)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.IsTotalPayment.ToString, GetType(Boolean)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.AccountCC.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.UserCC.ToString, GetType(String)))
+
                 Return m_DbFields
             End Function
 

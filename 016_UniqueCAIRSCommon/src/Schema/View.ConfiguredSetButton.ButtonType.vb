@@ -11,6 +11,9 @@ Namespace Schema
                 Intercom = 2
                 CPU = 3
                 None = 4
+                ' Named by the client's set management (ConfiguredSetDevice.GetButtonNumberForFeature, ConfiguredSetCS1000); the next free values.
+                UserButton = 5
+                CS1000 = 6
             End Enum
         End Class
     End Class

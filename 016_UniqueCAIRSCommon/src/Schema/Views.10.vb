@@ -44,6 +44,33 @@ Partial Public Class View
             IntercomGroupMemberGUID
             CallPickUpGroupMemberGUID
             AutomaticCallDistributionMemberGUID
+            ' Columns of SetButton, DirectoryLine and CallPickUpGroupMember (all selected by GetFields) that the client's set management names.
+            Appearance
+            Applications
+            ApplicationsGUID
+            AssociatedSetGroupButtonGuid
+            BUTTON_NAME
+            BUTTON_NUMBER_DISPLAY
+            BilledName
+            Blank
+            ButtonLabel
+            ButtonText
+            CalledFaceplateGUID
+            DefaultApplications
+            DirectoryLineTransSwitchGUID
+            IsDefault
+            ParentButtonType
+            PickupNumber
+            PrimaryButtonGuid
+            RingPatternName
+            SetButtonFeatureGuid
+            SetGroupPrimaryDirectoryLinePropertyGuid
+            SpecialComments
+            SwitchButton
+            ToneRingingPattern
+            UnicodeDisplay
+            DirectoryLineDN
+            Publishing
         End Enum
 
         Private Function GetFields() As Utilities.DBFieldCollection

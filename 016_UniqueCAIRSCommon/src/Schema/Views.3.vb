@@ -37,6 +37,10 @@ Partial Public Class View
             dbFields.Add(VendorMediaImportProjectFileRawDataRow_T(VendorMediaImportProjectFileRawDataRow.Fields.Row_Data), Fields.Row_Data.ToString)
             dbFields.Add(VendorMediaImportProjectFileRawDataRow_T(VendorMediaImportProjectFileRawDataRow.Fields.Import_Group_GUID), Fields.Import_Group_GUID.ToString)
             dbFields.Add(VendorMediaImportProjectFileRawDataRow_T(VendorMediaImportProjectFileRawDataRow.Fields.Import_Processed), Fields.Import_Processed.ToString)
+            ' True when the row's import failed: Failed_Status holds the reason then, and is NULL or
+            ' empty otherwise.
+            Dim fnFailed As String = VendorMediaImportProjectFileRawDataRow_T.Fn(VendorMediaImportProjectFileRawDataRow.Fields.Failed_Status, True)
+            dbFields.Add(New DBField(String.Empty, "CASE WHEN " & fnFailed & " IS NULL OR " & fnFailed & " = '' THEN CAST(0 AS BIT) ELSE CAST(1 AS BIT) END", Fields.FailedStatus.ToString, GetType(Boolean)))
 
             Return dbFields
         End Function
@@ -54,6 +58,7 @@ Partial Public Class View
             Row_Data
             Import_Group_GUID
             Import_Processed
+            FailedStatus
         End Enum
 
         ''' <summary>

@@ -369,6 +369,8 @@ Namespace Schema
 			None
 			' Stored in the same column as DTO.Table.WorkOrderMain.CurrentStatus, whose 0..8 are taken.
 			Invoiced = 9
+			' A work center of an order that is not the active one (the DTO's Not_Active, 6).
+			[ReadOnly] = 6
 		End Enum
 
 		Public Shared Function DropdownManagerForCurrentStatus() As DBField.DropdownManagerClass

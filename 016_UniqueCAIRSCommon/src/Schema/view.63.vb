@@ -536,6 +536,9 @@ Partial Public Class View
       GUID
       PrimaryDirectoryLineListingGUID
       Port_Name
+      ' The line's key text on its set (the set button's text, e.g. "Key 12"), which 018 DirectoryLine
+      ' reads to pick a CS1000 primary line.
+      Line
     End Enum
 
     Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -552,6 +555,8 @@ Partial Public Class View
       mycol.Add(New DBField(portobj.TableName, portobj.Fn(PortDetail.Fields.Port_Name), Fields.Port_Name.ToString, GetType(String)))
       mycol.Add(New DBField(directorylineobj.TableName, directorylineobj.Fn(DirectoryLine.Fields.GUID), Fields.GUID.ToString, GetType(Guid)))
       mycol.Add(New DBField(directorylineobj.TableName, directorylineobj.Fn(DirectoryLine.Fields.PrimaryDirectoryLineListingGUID), Fields.PrimaryDirectoryLineListingGUID.ToString, GetType(Guid)))
+      Dim setbuttonobj As New SetButton
+      mycol.Add(New DBField(setbuttonobj.TableName, setbuttonobj.Fn(SetButton.Fields.ButtonText), Fields.Line.ToString, GetType(String)))
 
       Return mycol
     End Function

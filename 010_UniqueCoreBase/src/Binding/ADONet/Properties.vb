@@ -143,6 +143,10 @@ Namespace Binding.ADONet
             ShortDate
             ShortTime
             Time_Rounded_mmss_Tenths
+            ' Named by 018 (BillingReportTemplate, UserActivityLog).
+            FixedDecimal
+            Number
+            LocalizedString
         End Enum
 
         ''' <summary>

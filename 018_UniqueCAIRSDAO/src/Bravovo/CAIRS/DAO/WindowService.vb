@@ -138,8 +138,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.UPDATE.Services"
 					UpdateServices(p_modelState)
 				Case "WindowService.UPDATE.Run911Interface"
-					Dim theInterface As New Interface911
-					theInterface.Run911InterfaceFromService(p_modelState, m_UserPrivs)
+					Unique.Framework.SystemSetting.Data.Interface911.Interface911StandIn.Run911InterfaceFromService(p_modelState)
 				Case "WindowService.UPDATE.Run411Interface"
 					Dim theInterface As New Interface411
 					theInterface.Run411InterfaceFromService(p_modelState, m_UserPrivs)
@@ -191,7 +190,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.CALTETIXSwitchSync"
 					Unique.SwitchAPI.CALTETIX.CALTETIXSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.AvayaSipSync"
-					Unique.SwitchAPI.Avaya.AvayaSipSync.DoAllAvayaSipSyncs(p_modelState)
+					Unique.SwitchAPI.Avaya.AvayaSipSyncStandIn.DoAllAvayaSipSyncs(p_modelState)
 				Case "WindowService.AvayaDataSync"
 					Unique.Framework.StandardSets.Sync.Avaya.AvayaSyncManager.DoAvayaDataSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.LegacyToStandardRecordSync"
@@ -204,7 +203,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.WorkOrderMetrics"
 					Unique.WorkOrder.Metrics.DoMetrics(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.ManagePreventiveMaintenanceJobs"
-					Unique.Framework.PreventiveMaintenanceJob.Data.StandardActions.ManageCESProcess(p_modelState, m_UserPrivs.CoreUser)
+					Unique.Framework.PreventiveMaintenanceJob.Data.PreventiveMaintenanceJobCESProcessStandIn.ManageCESProcess(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.StandardReports"
 					Unique.Framework.StandardReports.Data.StandardActions.ManageCESProcess(p_modelState)
 				Case "WindowService.SyncAccountsWithCustomerCode"
@@ -241,7 +240,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.CollectRawData"
 					Unique.Framework.Collect.CollectRawDataCESProcess.RunProcess(p_modelState)
 				Case "WindowService.ProcessRawData"
-					Unique.Framework.Collect.ProcessRawDataCESProcess.RunProcess(p_modelState)
+					Unique.Framework.Collect.ProcessRawDataCESProcessStandIn.RunProcess(p_modelState)
 				' Keys not listed here are handed to DAOBase, which gives them its own handling.
 				Case Else
 					MyBase.ManageCustomActionKey(p_modelState)

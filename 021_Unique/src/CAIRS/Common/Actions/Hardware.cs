@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the Hardware class
     /// </summary>
-    public class Hardware : IActionClass
+    public class Hardware : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -12,6 +12,8 @@ namespace Unique.DTO.Table.ActionSecurity
         Special_Actions = 1005,
         Switch_Actions = 1006,
         Work_Center_Actions = 1007,
+        // Named by 001 FrmSetManagementList (AddActionItemKey); the next free value.
+        Desktop = 1008,
     }
 
     /// <summary>
@@ -25,6 +27,10 @@ namespace Unique.DTO.Table.ActionSecurity
         UpdateKey = 102,
         InsertKey = 103,
         DeleteKey = 104,
+        // Named by 001 FrmSetManagementList (AddActionItemKey); the next free values. Cast to
+        // Fields, 105 and 106 read as Full_Menu_Path_and_Name and Related_Group_Type.
+        Standard = 105,
+        Template = 106,
     }
 
     /// <summary>

@@ -22,7 +22,11 @@ namespace Unique.DTO.Table.BilledAssignmentAccounts
 		Billing = 11,
 		DataUsageCharge = 12,
 		DataUsage = 13,
-		BilledCharge = 14
+		BilledCharge = 14,
+		// Named by the client's customer-code accounting check (each kind is validated for overlapping dates); no stored value shown anywhere: the next free values.
+		Charge = 15,
+		Adjustment = 16,
+		SideAgreement = 17
 	}
 
 	/// <summary>

@@ -10,5 +10,7 @@ namespace Unique.DTO.Table.BillingPeriodRun
 		Standard = 0,
 		CostTransfer = 1,
 		Adjustment = 2,
+		// Named by the client's billing-run window (only such runs may adjust rates); no stored value shown anywhere: the next free value.
+		EditedTransaction = 3,
 	}
 }

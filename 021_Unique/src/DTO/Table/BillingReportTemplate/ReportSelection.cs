@@ -14,5 +14,6 @@ namespace Unique.DTO.Table.BillingReportTemplate
 		Charge_Summary_By_Rollup_Organization_And_Account = 6,
 		Charge_Summary_By_Rollup_Organization = 7,
 		Charge_Summary_By_Rollup_Org_And_Extension = 8,
+		SmartReport = 9,
 	}
 }

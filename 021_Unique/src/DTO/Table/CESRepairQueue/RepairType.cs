@@ -7,5 +7,7 @@ namespace Unique.DTO.Table.CESRepairQueue
 		 /// </summary>
 		 RelinkBillingPeriodImportedTransfer = 0,
 		 SummarizeAndTransferCalls = 1,
+		 CreateMissingChargeOriginalGUID = 2,
+		 ConvertImportedCallToImportChargeAndTransfer = 3,
 	}
 }

@@ -15,5 +15,11 @@ namespace Unique.DTO.Table.CrossConnect
 		Unassigned = 3,
 		Yes = 4,
 		No = 5,
+		/// <summary>
+		/// Named by 001 FrmConfSetDetailsNew (a set without a port moves from Undedicated to
+		/// Dedicated plant); the next free values.
+		/// </summary>
+		Dedicated = 6,
+		Undedicated = 7,
 	}
 }

@@ -41,5 +41,9 @@ namespace Unique.DTO.Table.SetTypeButton
 		Other						= 29,
 		// Named by 018 ComparisonBase (a button with no assignment); the next free value.
 		Empty						= 30,
+		// Named by 001 ConfiguredSetDevice (the set type's virtual buttons) and FrmConfSetDetailsNew
+		// (scripts written under the confirmation step); the next free values.
+		VirtualButton				= 31,
+		Confirmation				= 32,
 	}
 }

@@ -97,6 +97,17 @@ namespace Unique.DTO.Table.Switch
 		CS1000_MPB						= 37,
 		CS2100_CEBus					= 38,
 		IP_SAX							= 39,
-		SDMS_5E_AutoCut_x70				= 40
+		SDMS_5E_AutoCut_x70				= 40,
+		// Named by 001 set management (ConfiguredSet*, FrmConfSetDetailsNew); no stored value shown anywhere: the next free values.
+		ASM								= 41,
+		CAMA							= 42,
+		DACSCO							= 43,
+		Digital							= 44,
+		IntecomMatrix					= 45,
+		NEAXClass5						= 46,
+		NECNEAXClass5					= 47,
+		SX20							= 48,
+		// Named by 001 FrmJuniorScriptPrompts (feature text of the set's features); the next free value.
+		LawSignal						= 49
 	}
 }

@@ -30,5 +30,10 @@ namespace Unique.DTO.Table.SwitchFeatureCode
 		Physician					= 11,
 		Pharmacist					= 12,
 		Other						= 13,
+		// Named by 001 ConfiguredSet (features of a hybrid analog button, of a called appearance or
+		// directory console, and of a TDC button); the next free values.
+		HybridAnalog				= 14,
+		Call						= 15,
+		TDC							= 16,
 	}
 }

@@ -16,6 +16,8 @@ namespace Unique.DTO.Table.VendorInvoiceImportFile
 		Billed							= 8,
 		Loading_Template				= 9,
 		Upload_Paused					= 10,
-        Ready_To_Import_Failures		= 11
+        Ready_To_Import_Failures		= 11,
+		// Named by the client's vendor invoice window (an invoice whose first file row holds no file); no stored value shown anywhere: the next free value.
+		NoFile							= 12
     }
 }

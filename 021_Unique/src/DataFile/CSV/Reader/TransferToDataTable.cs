@@ -108,7 +108,7 @@ namespace Unique.DataFile.CSV.Reader
         /// The fields of the next record, which spans more than one line when a quoted field holds
         /// a line break; null at the end of the file. The lines read are appended to raw.
         /// </summary>
-        private List<string> ReadRecord(TextReader reader, StringBuilder raw)
+        internal List<string> ReadRecord(TextReader reader, StringBuilder raw)
         {
             string line = reader.ReadLine();
             if (line == null)

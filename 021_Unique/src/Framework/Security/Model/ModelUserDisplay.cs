@@ -62,6 +62,8 @@ namespace Unique.Framework.Security.Model
         public string UserName { get; set; }
         public string FirstName { get; set; }
         public string LastName { get; set; }
+        /// <summary>The user's job title, as the work center lists show it.</summary>
+        public string JobTitle { get; set; }
 
         public string FullDisplayName
         {

@@ -119,6 +119,12 @@ Namespace Global.Unique.CAIRS.Common.Schema
             inc_911_Fld.DropdownManager = New Utilities.DBField.EnumDropdownManagerClass(Of Unique.DTO.Table.CrossConnect.IncludeIn911Options)
             m_DbFields.Add(inc_911_Fld)
 
+            ' Columns the client's set management (FrmConfSetDetailsNew connectivity) names; nullable, session-8 ruling; the Connectivity view selects them.
+            m_DbFields.Add(New DBField(TableName, Fields.FacilityID.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Facility ID of the cross connect (named by the client's set management)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Co.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Co of the cross connect (named by the client's set management)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Rack.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Rack of the cross connect (named by the client's set management)."))
+            m_DbFields.Add(New DBField(TableName, Fields.PortDirectoryNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Port Directory Number of the cross connect (named by the client's set management)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DesignGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Design Guid of the cross connect (named by the client's set management)."))
             Return m_DbFields
         End Function
 
@@ -393,6 +399,12 @@ Namespace Global.Unique.CAIRS.Common.Schema
             Assignment
             IsDedicated
             MasterPtr
+            ' Columns the client's set management (FrmConfSetDetailsNew connectivity) names; nullable, session-8 ruling; the Connectivity view selects them.
+            FacilityID
+            Co
+            Rack
+            PortDirectoryNumber
+            DesignGuid
         End Enum
     End Class
 End Namespace

@@ -1,0 +1,20 @@
+// Stand-in for the ALI file transfer service process (sends the 911 ALI files to the carrier). No part
+// holds the engine; this class does no work.
+using Unique.Utilities;
+
+namespace Unique.SwitchAPI.AliFileTransfer
+{
+    /// <summary>
+    /// Stand-in: the ALI file transfer is not part of this build.
+    /// </summary>
+    public class AliFileTransferDTO
+    {
+        /// <summary>
+        /// Sets the model state's exception to say that the ALI file transfer is not part of this build.
+        /// </summary>
+        public static void ManageFileTranfer(ModelState p_modelState)
+        {
+            p_modelState.Exception = new UniqueException("The ALI file transfer is not part of this build.");
+        }
+    }
+}
