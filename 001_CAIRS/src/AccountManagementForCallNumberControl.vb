@@ -639,7 +639,7 @@ Public Class AccountManagementForCallNumberControl
                 ElseIf helpAccountPrimary.RowCount = 0 Then
                     Exit Sub
                 Else
-                    Me.AddRowsMatchingChargeType(helpAccountPrimary, Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.CallNumberGeneral, lastAccountEndDate)
+                    Me.AddRowsMatchingChargeType(helpAccountPrimary, Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges, lastAccountEndDate)
 
                 End If
 
@@ -649,7 +649,7 @@ Public Class AccountManagementForCallNumberControl
         Catch ex As Exception
             ' This runs inside the load-completed handler. Errors are shown on the grid instead of
             ' being thrown.
-            Me.grdCallNumberAccountHistory.Exception = ex
+            Me.grdCallNumberAccountHistory.LoadException = ex
         End Try
 
     End Sub
@@ -663,7 +663,7 @@ Public Class AccountManagementForCallNumberControl
         Dim maxDate As Nullable(Of Date) = Nothing
 
         For Each item In lstAccouts
-            If item.ChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All OrElse item.ChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.CallNumberGeneral Then
+            If item.ChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges OrElse item.ChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges Then
             Else
                 Continue For
             End If
@@ -742,7 +742,7 @@ Public Class AccountManagementForCallNumberControl
                 newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.BilledAssignmentGUID, False)) = Me.m_manageGrid.BilledAssignmentGuid
                 ' The copied row's charge type is always CallNumberGeneral, whatever chargeType
                 ' was passed.
-                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.ChargeType, False)) = CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.CallNumberGeneral)
+                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.ChargeType, False)) = CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges)
                 newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Site_GUID, False)) = item.SiteGUID
                 newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.BillingAccount_GUID, False)) = item.BillingAccountGUID
                 If item.OrganizationGUID <> Guid.Empty Then newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Organization_GUID, False)) = item.OrganizationGUID

@@ -16,6 +16,8 @@ Public Class ButtonAppearance : Implements IEquatable(Of ButtonAppearance)
         FkmFeature
         IntercomGroup
         CpuGroup
+        ' Named by ButtonPropertiesDisplayNew (a virtual button's appearance); the next free value.
+        Virtual
     End Enum
 
     ''' <summary>

@@ -66,7 +66,7 @@ Partial Public Class ButtonPropertiesDisplayNew
         Me.lklAddIntercom.Enabled = False
         Me.lklAddCpuGroup.Visible = False
 
-      Case Unique.DTO.Table.Switch.SwitchType.iClass, Unique.DTO.Table.Switch.SwitchType.Cisco
+      Case Unique.DTO.Table.Switch.SwitchType.iClass, Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager
         Me.lklAddNumber.Enabled = True
         Me.lklAddFeature.Enabled = True
         Me.lklAddIntercom.Enabled = True
@@ -78,7 +78,7 @@ Partial Public Class ButtonPropertiesDisplayNew
         Me.lklAddIntercom.Enabled = False
         Me.lklAddCpuGroup.Visible = False
 
-      Case Unique.DTO.Table.Switch.SwitchType.CALTETIX
+      Case Unique.DTO.Table.Switch.SwitchType.CALTETIX_3C
         Me.lklAddNumber.Enabled = True
         Me.lklAddFeature.Enabled = True
         Me.lklAddIntercom.Enabled = False
@@ -104,18 +104,18 @@ Partial Public Class ButtonPropertiesDisplayNew
     End Select
 
     'If the data is locked, disable some actions
-    If Display.Properties.ColumnReadOnly(Me.ConfiguredSet.Buttons.Columns(Me.ConfiguredSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.BnIntercomSetKey, False))) Then
+    If Display.Properties.ColumnReadOnly(Me.ConfiguredSet.Buttons.Columns(Me.ConfiguredSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.IntercomGroupGUID, False))) Then
       Me.lklAddIntercom.Enabled = False
     End If
 
-    If Display.Properties.ColumnReadOnly(Me.ConfiguredSet.Buttons.Columns(Me.ConfiguredSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.BnGroupPosition, False))) Then
+    If Display.Properties.ColumnReadOnly(Me.ConfiguredSet.Buttons.Columns(Me.ConfiguredSet.ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.CallPickUpGroupGUID, False))) Then
       Me.lklAddCpuGroup.Enabled = False
     End If
 
     'Disable the add number action for virtual buttons
     If Me.ConfiguredSet.SelectedAppearance IsNot Nothing Then
       ' Virtual buttons cannot take a number, even on switch types that allow adding one.
-      If Me.ConfiguredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.Virtual Then
+      If Me.ConfiguredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.VirtualButton Then
         Me.lklAddNumber.Enabled = False
       End If
     End If
@@ -146,14 +146,14 @@ Partial Public Class ButtonPropertiesDisplayNew
       Dim buttonText As String = String.Empty
       If Me.ConfiguredSet.HasButton(btnNumber, btnType, 0) Then
         Select Case Me.ConfiguredSet.GetButtonValue(Of Schema.View.ConfiguredSetButton.ConfiguredSetButtonType)(ConfiguredSetButton.Fields.ConfSetButtonType, btnNumber, btnType, 0, DataRowVersion.Current)
-          Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.General
-            buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.BnDefaultLabel, btnNumber, btnType, 0, DataRowVersion.Current)
-          Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Manufacturer
+          Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number
+            buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.ButtonLabel, btnNumber, btnType, 0, DataRowVersion.Current)
+          Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature
             buttonText = Me.ConfiguredSet.GetManufacturerFeatureName(btnNumber, btnType, 0)
           Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom
-            buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.BnIntercomSetKey, btnNumber, btnType, 0, DataRowVersion.Current)
-          Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CallPickupGroup
-            buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.BnGroupPosition, btnNumber, btnType, 0, DataRowVersion.Current)
+            buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.IntercomGroupGUID, btnNumber, btnType, 0, DataRowVersion.Current)
+          Case Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU
+            buttonText = Me.ConfiguredSet.GetButtonValueTranslated(ConfiguredSetButton.Fields.CallPickUpGroupGUID, btnNumber, btnType, 0, DataRowVersion.Current)
         End Select
         buttonRow(col.ColumnName) = buttonText
       Else
@@ -176,12 +176,12 @@ Partial Public Class ButtonPropertiesDisplayNew
     If Me.ConfiguredSet.SetType Is Nothing Then
       ' With no set type there is one placeholder column "Single-00", so the grid still has a cell
       ' and GetTypeAndNumber yields Single and 0.
-      buttonsTable.Columns.Add(String.Concat(Unique.DTO.Table.SetTypeButton.ButtonType.Single.ToString, "-00"))
+      buttonsTable.Columns.Add(String.Concat(Unique.DTO.Table.SetTypeButton.ButtonType.Standard.ToString, "-00"))
       row(0) = ""
     Else
       For i As Integer = 0 To Me.ConfiguredSet.SetTypeVirtualButtons.Rows.Count - 1
-        Dim btnNumber As Integer = CInt(Me.ConfiguredSet.SetTypeVirtualButtons.Rows(i)(Schema.SetTypeVirtualButton.Fields.BtnNumber.ToString))
-        Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(CByte(Me.ConfiguredSet.SetTypeVirtualButtons.Rows(i)(Schema.SetTypeVirtualButton.Fields.BtnRecType.ToString)), Unique.DTO.Table.SetTypeButton.ButtonType)
+        Dim btnNumber As Integer = CInt(Me.ConfiguredSet.SetTypeVirtualButtons.Rows(i)(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))
+        Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(CByte(Me.ConfiguredSet.SetTypeVirtualButtons.Rows(i)(Schema.SetTypeVirtualButton.Fields.Button_Type.ToString)), Unique.DTO.Table.SetTypeButton.ButtonType)
         buttonsTable.Columns.Add(String.Format("{0}-{1}", btnType, btnNumber.ToString("00")))
       Next
     End If
@@ -374,8 +374,8 @@ Partial Public Class ButtonPropertiesDisplayNew
         Me.ChangeDisplay(True)
       Case ButtonAppearance.AppearanceType.Number, _
            ButtonAppearance.AppearanceType.Feature, _
-           ButtonAppearance.AppearanceType.Intercom, _
-           ButtonAppearance.AppearanceType.CPUG, _
+           ButtonAppearance.AppearanceType.IntercomGroup, _
+           ButtonAppearance.AppearanceType.CpuGroup, _
            ButtonAppearance.AppearanceType.Virtual
         Me.ChangeDisplay(False)
     End Select
@@ -481,7 +481,7 @@ Partial Public Class ButtonPropertiesDisplayNew
     ' With no selection, the set's primary key is used as a Single button.
     If Me.SelectedAppearance Is Nothing Then
       buttonNumber = Me.ConfiguredSet.PrimaryKey
-      buttontype = DTO.Table.SetTypeButton.ButtonType.Single
+      buttontype = DTO.Table.SetTypeButton.ButtonType.Standard
     Else
       buttonNumber = Me.SelectedAppearance.ButtonNumber
       buttontype = Me.SelectedAppearance.ButtonType
@@ -530,7 +530,7 @@ Partial Public Class ButtonPropertiesDisplayNew
 
       ' For the set's primary Single button, the cleanup below runs only when DeleteButton returns
       ' False. For every other button it runs only when DeleteButton returns True.
-      If .ButtonNumber = Me.ConfiguredSet.PrimaryKey AndAlso .ButtonType = DTO.Table.SetTypeButton.ButtonType.Single Then
+      If .ButtonNumber = Me.ConfiguredSet.PrimaryKey AndAlso .ButtonType = DTO.Table.SetTypeButton.ButtonType.Standard Then
         If success Then Exit Sub
       Else
         If success = False Then Exit Sub
@@ -539,7 +539,7 @@ Partial Public Class ButtonPropertiesDisplayNew
 
     ' This reuses the internal delete handler to blank the cell at mCellIndex and show the empty
     ' panel. The handler does not read these event args.
-    ConfiguredSet_ButtonDeletedInternally(Me, New ButtonChangedEventArgs(0, DTO.Table.SetTypeButton.ButtonType.Single, 0))
+    ConfiguredSet_ButtonDeletedInternally(Me, New ButtonChangedEventArgs(0, DTO.Table.SetTypeButton.ButtonType.Standard, 0))
   End Sub
 
 #End Region

@@ -4,6 +4,7 @@ Imports System.IO
 Imports CAIRS.ControlUtilities.Storage
 Imports CAIRS.ControlUtilities.StoragePublic
 Imports Unique.CoreBase
+Imports EventLogWriter = Unique.CoreBase.EventLogWriter
 Imports Unique.DTO.Table.VendorInvoiceImportFile
 Imports Unique.CAIRS.Common
 Imports Unique.Framework.SystemSetting
@@ -279,8 +280,8 @@ Public Class CoreClientUploadManager
             Dim invoiceNumber As String = StringManip.ObjectToCStr(modelUpload.HashTable.Item("InvoiceNumber"))
 
             'update status of the file only on the first upload chunk of a new file
-            If fileInfo.Status = Status.None Then
-                Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.NotProcessed)
+            If fileInfo.Status = Status.Not_Started Then
+                Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Uploading)
             End If
 
             ' On failure the chain stops. The exception is kept so that the Cancel button can show
@@ -292,7 +293,7 @@ Public Class CoreClientUploadManager
                 End If
                 m_Exception = modelUpload.Exception
                 If fileInfo IsNot Nothing Then
-                    Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.UploadFailed)
+                    Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Failed)
                 End If
                 Exit Sub
             End If
@@ -313,7 +314,7 @@ Public Class CoreClientUploadManager
                 EventLogWriter.WriteToEventLog("File upload was cancelled", EventLogEntryType.Information)
                 Threading.Thread.Sleep(2000)
                 ObjectHelper.DestroyObject(m_FrmStatus)
-                CAIRS.VendorMediaUICode.FileUpdate.DoUpdateInProcessing(fileInfo.VendorInvoiceGUID, Status.ProcessingCanceled)
+                CAIRS.VendorMediaUICode.FileUpdate.DoUpdateInProcessing(fileInfo.VendorInvoiceGUID, Status.Upload_Cancelled)
                 RefreshForm()
                 Exit Sub
             End If
@@ -334,7 +335,7 @@ Public Class CoreClientUploadManager
                 fileInfo.MutualImportPath = CStr(modelUpload.HashTable.Item("UpdateKeys_UpdateFileLocation"))
                 fileInfo.RecordUploadCount = numberOfImports
                 fileInfo.UploadedImportFile = True
-                Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Waiting)
+                Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Ready_For_CES_Process)
 
                 'remove progress bar if exists from matching file
                 For i As Integer = ListOfUploadFiles.Count - 1 To 0 Step -1
@@ -359,7 +360,7 @@ Public Class CoreClientUploadManager
                             fileInfo.MutualImportPath = CStr(modelUpload.HashTable.Item("UpdateKeys_UpdateFileLocation"))
                             fileInfo.RecordUploadCount = CInt(modelList.HashTable.Item("NumberOfImported"))
                             fileInfo.UploadedImportFile = True
-                            Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Waiting)
+                            Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Ready_For_CES_Process)
 
                         End If
 
@@ -385,9 +386,9 @@ Public Class CoreClientUploadManager
             SaveUploadFilesState()
 
             If Not m_IsPaused Then
-                If fileInfo.Status = Status.Paused Then
-                    Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateInProcessing(fileInfo.VendorInvoiceGUID, Status.None)
-                    Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.NotProcessed)
+                If fileInfo.Status = Status.Upload_Paused Then
+                    Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateInProcessing(fileInfo.VendorInvoiceGUID, Status.Not_Started)
+                    Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Uploading)
                 End If
                 ' CancelUpload clears m_UploadInProgress, which stops the chain here.
                 If m_UploadInProgress Then
@@ -395,7 +396,7 @@ Public Class CoreClientUploadManager
                 End If
             Else
                 'last file was paused
-                Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateInProcessing(fileInfo.VendorInvoiceGUID, Status.Paused)
+                Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateInProcessing(fileInfo.VendorInvoiceGUID, Status.Upload_Paused)
 
                 If m_UploadInProgress Then
                     ' Pausing disabled this button. It is enabled again only once the in-flight
@@ -504,7 +505,7 @@ Public Class CoreClientUploadManager
         If Not IsUploadInProgress() Then
             m_InvoiceGUID = fileInfo.VendorInvoiceGUID
         End If
-        Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.None)
+        Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Not_Started)
         ' Switches ResumeUpload_CheckCompletion to invoice-scoped processing.
         m_OnStartUp = False
         If (m_vendorHelperLst Is Nothing) Then

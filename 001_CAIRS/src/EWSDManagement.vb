@@ -59,7 +59,7 @@ Friend Class EWSDManagement
             ' The Else branch expects the lookup table to hold at least one row. A status other
             ' than assigned leaves the field unchanged.
             If dt.Rows(0)(dirSchema.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Status)).ToString.ToLower = "assigned" Then
-                Dim val As String = Common.SetTypeBO.GetCategoryName(CInt(dt.Rows(0)(dirSchema.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.SetType_))))
+                Dim val As String = Common.SetTypeBO.GetCategoryName(CInt(dt.Rows(0)(dirSchema.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Originating_Type))))
                 _confSet.SetScriptFieldToValue(_confSet.SpecializedSwitchFieldsSchema.TableName, _confSet.SpecializedSwitchFieldsSchema.Fn(Common.Schema.SpecializedSwitchFields.Fields.SwitchLineType), val, val, btnNumber, btnType)
             End If
         End If
@@ -92,7 +92,7 @@ Friend Class EWSDManagement
             Dim dt As DataTable = e.GetValueFromHash(Of DataSet)("DataSet").Tables(0)
             If dt.Rows.Count > 0 Then
                 If dt.Rows(0).Item(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Status)).ToString.ToUpper = "ASSIGNED" Then
-                    If CInt(dt.Rows(0).Item(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.SetType_))) = 0 Then
+                    If CInt(dt.Rows(0).Item(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Originating_Type))) = 0 Then
                         ' The GUID sent with the request and the returned row's GUID fill the two
                         ' GUID slots. An addition carries no features table.
                         ModifiedAnalogAppearances.Add(New Common.ModifiedAnalogAppearance(Common.ModifiedAnalogAppearance.AddOrDelete.Add, e.GetValueFromHash(Of Guid)("GUID"), CType(dt.Rows(0)(schemaDNS.Fn(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.GUID)), Guid), Nothing))

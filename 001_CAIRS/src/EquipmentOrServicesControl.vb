@@ -313,17 +313,17 @@ Public Class EquipmentOrServicesControl
         primaryBand.Summaries.Clear()
         primaryBand.SummaryFooterCaption = String.Empty
 
-        Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.MonthlyCost))
+        Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Recurring_Cost))
         Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.One_Time_Cost))
         Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.ProratedCost))
-        Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.TotalCost))
+        Me.AddCostSummary(primaryBand, fields.FnAdditional(Unique.CAIRS.Common.Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.Total_Recurring_Cost))
 
         Dim uColPriority = TryGetColumn(primaryBand, fields.Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.Priority, False))
         If uColPriority IsNot Nothing Then
             uColPriority.CellAppearance.TextHAlign = Infragistics.Win.HAlign.Right
         End If
 
-        Dim uColNotes = TryGetColumn(primaryBand, fields.Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentNotes, False))
+        Dim uColNotes = TryGetColumn(primaryBand, fields.Fn(Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.Notes, False))
         If uColNotes IsNot Nothing Then
             ' Notes are edited through the cell button, which is handled in
             ' m_grdEquipment_ClickCellButton.
@@ -463,7 +463,7 @@ Public Class EquipmentOrServicesControl
     End Sub
 
     Private Sub m_grdEquipment_ClickCellButton(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles m_grdEquipment.ClickCellButton
-        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentNotes.ToString Then
+        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.Notes.ToString Then
             Dim existingText = e.Cell.Text
             Dim newText = FrmGeneralEditTextOnlyNote.ShowUpdateText(existingText)
             ' Writing only on change keeps an unchanged note from marking the row as edited.

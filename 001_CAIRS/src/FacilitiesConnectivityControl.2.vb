@@ -17,11 +17,11 @@ Partial Public Class FacilitiesConnectivityControl
         ' The skip flag only suppresses turning the indicator on; TurnOffWait ignores it, so
         ' turning off always clears the circle.
         If SkipLoadIndicator Then Exit Sub
-        UI.RotatingCircleManager.SetWaitCircleState(Me.RotatingCircle1, True)
+        RotatingCircleManager.SetWaitCircleState(Me.RotatingCircle1, True)
     End Sub
 
     Public Sub TurnOffWait() Implements Utilities.BaseClass.IWaitConfigCustom.TurnOffWait
-        UI.RotatingCircleManager.SetWaitCircleState(Me.RotatingCircle1, False)
+        RotatingCircleManager.SetWaitCircleState(Me.RotatingCircle1, False)
     End Sub
 
 #End Region
@@ -39,7 +39,7 @@ Partial Public Class FacilitiesConnectivityControl
     Private Sub Initialize()
         ' The exception presenter is created before any other setup so that later steps can report
         ' through it.
-        m_exceptionManager = New UI.UICore.Utilities.ExceptionPresenter(Me)
+        m_exceptionManager = New Unique.CAIRS.UI.UICore.Utilities.ExceptionPresenter(Me)
 
         Displays.ApplyStandardGridAppearance(uGrid, False)
 

@@ -59,7 +59,7 @@ Partial Public Class FacilitiesConnectivityControl
 
 						'This is a setting a hidden value (keys are not in the picklist dropdown but data loaded from other sources),
 						'not visible to the user and as such more of an exception rather than setting what you see in the picklist.
-						Dim FNBUILDING_KEY As String = schBuilding.Fn(ConnectivityBuildingPickList.Fields.VALUE_BUILDING_KEY)
+						Dim FNBUILDING_KEY As String = schBuilding.Fn(ConnectivityBuildingPickList.Fields.TerminalGUID)
 						' Copies the selected row's building key column into the terminal
 						' cell. It then runs the terminal branch, which commits the row and
 						' resyncs the binding posts of the row above.
@@ -67,7 +67,7 @@ Partial Public Class FacilitiesConnectivityControl
 							frameCell.Value = .ValueInSelectedRow(FNBUILDING_KEY)
 							AfterCrossCellUpdate_TerminalView(frameCell.Column.Key, frameCell)
 						End If
-						Dim FNBUILDING_NUMBER As String = schBuilding.Fn(ConnectivityBuildingPickList.Fields.DataVALUE_BuildingNUMBER)
+						Dim FNBUILDING_NUMBER As String = schBuilding.Fn(ConnectivityBuildingPickList.Fields.SiteGUID)
 						' Copies the selected row's building number column into the site cell.
 						If .HasColumn(FNBUILDING_NUMBER) Then
 							Dim siteCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityTerminalList.Fields.SiteGUID.ToString)
@@ -140,7 +140,7 @@ Partial Public Class FacilitiesConnectivityControl
 	Private Sub AfterCrossCellUpdate_ConnectivityPathView(ByVal colName As String, ByVal cellUpdated As UltraGridCell)
 		If colName = ConnectivityPathList.Fields.ConnectionGUID.ToString Then
 			Dim connectionKey As Guid = CType(cellUpdated.Value, Guid)
-			Dim cableGuidCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityPathList.Fields.PathKEY.ToString)
+			Dim cableGuidCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityPathList.Fields.ConnectionPathGUID.ToString)
 			Dim tag As String = GetConnectionPathTag(cellUpdated)
 			' If the dropdown has not yet been displayed (edited/updated) then return it to their original empty settings (no guid) to reload properly
 			If Not DropDownAlreadyLoaded(cableGuidCell, tag) Then
@@ -180,7 +180,7 @@ Partial Public Class FacilitiesConnectivityControl
 				End If
 				bldToAutoSelect.BuildingCell.Row.ExpandAll()
 			End If
-		ElseIf colName = ConnectivityPathList.Fields.PathKEY.ToString Then
+		ElseIf colName = ConnectivityPathList.Fields.ConnectionPathGUID.ToString Then
 			' A DBNull path is ignored before the Guid cast.
 			If cellUpdated.Value Is DBNull.Value Then
 				Exit Sub
@@ -218,7 +218,7 @@ Partial Public Class FacilitiesConnectivityControl
 
 			' Matches the path key against the parent row's terminal key. When nothing
 			' matches, the row is left as it was.
-			seTerminalApp = New Search.Group(Search.SearchOperator.AND_Sql)
+			seTerminalApp = New Search.Group(Search.SearchOperator.AND)
 			seTerminalApp.AddItemToSearch(New Search.Item("ValueKEY", "=", pathKey, System.Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 			seTerminalApp.AddItemToSearch(New Search.Item(strValueListGroupType, "=", terminalKey, System.Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 			dtaTerminalApp = cableValueList.Search(seTerminalApp)
@@ -268,7 +268,7 @@ Partial Public Class FacilitiesConnectivityControl
 	''' terminal of the row below. All lookups go out as one PerformMultipleActions request.
 	''' </summary>
 	Private Sub UpdateInBindingPostInChildRows(ByVal parentRow As UltraGridRow)
-		Dim fnPathGuid As String = ConnectivityPathList.Fields.PathKEY.ToString()
+		Dim fnPathGuid As String = ConnectivityPathList.Fields.ConnectionPathGUID.ToString()
 		Dim fnInTerminalGuid As String = ConnectivityPathList.Fields.InTerminalGUID.ToString()
 
 		' Find the next terminal guid if one exists.
@@ -402,10 +402,10 @@ Partial Public Class FacilitiesConnectivityControl
 			Dim schFrame As TerminalFrame = New TerminalFrame()
 			' The frame type options come from the whole result table, not only the row copied
 			' into the cells.
-			Dim dt As DataTable = drMultiple.Table.DefaultView.ToTable(True, schFrame.Fn(TerminalFrame.Fields.value_value_key, False), schMult.Fn(ConnectionMultiple.Fields.term_appearance_key, False))
+			Dim dt As DataTable = drMultiple.Table.DefaultView.ToTable(True, schFrame.Fn(TerminalFrame.Fields.Frame_Name, False), schMult.Fn(ConnectionMultiple.Fields.term_appearance_key, False))
 			Dim ddvFrameType As IValueList
 			With dt
-				.Columns(schFrame.Fn(TerminalFrame.Fields.value_value_key, False)).ColumnName = "DataVALUE"
+				.Columns(schFrame.Fn(TerminalFrame.Fields.Frame_Name, False)).ColumnName = "DataVALUE"
 				.Columns(schMult.Fn(ConnectionMultiple.Fields.term_appearance_key, False)).ColumnName = "ValueKEY"
 			End With
 			ddvFrameType = Displays.BuildDropdownFromDataTable(dt, Nothing, ColumnStyle.Default)
@@ -455,7 +455,7 @@ Partial Public Class FacilitiesConnectivityControl
 		Dim FNSITE_KEY, FNFRAME_KEY As Guid
 		Dim NEXT_SITE_KEY As Guid
 		FNSITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.SiteGUID)))
-		FNFRAME_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.FrameKEY)))
+		FNFRAME_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.BuildingGUID)))
 		If FNFRAME_KEY = Guid.Empty Then Return selectedItemRetVal
 		NEXT_SITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.TerminalGUID)))
 		' blank dropdown is not dirty case, or it was dirty but was set to blank
@@ -484,12 +484,12 @@ Partial Public Class FacilitiesConnectivityControl
 				Dim hlp As New CAIRS.ControlUtilities.WinGridUtility.UltraGridHelper()
 				Dim dataRowTerminalList As DataRow = CAIRS.ControlUtilities.WinGridUtility.UltraGridHelper.GridRowRelatedDataRow(sourceRow, True)
 				Dim newRow As DataRow = dataRowTerminalList.Table.NewRow
-				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.pathTerminalKEY)) = Guid.NewGuid() 'give unique value
-				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.deviceKEY)) = amcDetails.CurrentFieldValue("GUID", True, False, False)
+				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.GUID)) = Guid.NewGuid() 'give unique value
+				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.CrossConnectGUID)) = amcDetails.CurrentFieldValue("GUID", True, False, False)
 				newRow.Item(colSite) = FNSITE_KEY
 				newRow.Item(colBuilding) = FNFRAME_KEY
 				newRow.Item(colFrame) = NEXT_SITE_KEY
-				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.displayOrder)) = dataRowTerminalList.Table.Rows.Count
+				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.Position)) = dataRowTerminalList.Table.Rows.Count
 				dataRowTerminalList.Table.Rows.Add(newRow)
 				' The new row is fetched again because the template add row is not the row
 				' just added.

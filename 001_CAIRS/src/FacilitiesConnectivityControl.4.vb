@@ -159,8 +159,8 @@ Partial Public Class FacilitiesConnectivityControl
 #Region " Initialize the Related Data "
 
             Dim schAssignment As New Unique.CAIRS.Common.Schema.AssignmentListData()
-            If ds.Tables.Contains(schAssignment.TableName) Then
-                DtAssnListData = ds.Tables(schAssignment.TableName)
+            If ds.Tables.Contains(schAssignment.TableOrViewName) Then
+                DtAssnListData = ds.Tables(schAssignment.TableOrViewName)
             End If
 
 #End Region
@@ -246,15 +246,15 @@ Partial Public Class FacilitiesConnectivityControl
                 dedicatedPlantDefaultValue = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.GetString("Dedicated Plant Default Value")
                 Dim dedicatedPlantDefault As DedicatedPlant
                 Select Case dedicatedPlantDefaultValue
-                    Case RemoveUnderscoresFromText(DedicatedPlant.Lateral_Switching.ToString)
-                        dedicatedPlantDefault = DedicatedPlant.Lateral_Switching
-                    Case RemoveUnderscoresFromText(DedicatedPlant.Cross_Connect.ToString)
-                        dedicatedPlantDefault = DedicatedPlant.Cross_Connect
+                    Case RemoveUnderscoresFromText(DedicatedPlant.Yes.ToString)
+                        dedicatedPlantDefault = DedicatedPlant.Yes
+                    Case RemoveUnderscoresFromText(DedicatedPlant.No.ToString)
+                        dedicatedPlantDefault = DedicatedPlant.No
                     Case Else
-                        dedicatedPlantDefault = DedicatedPlant.None
+                        dedicatedPlantDefault = DedicatedPlant.Unassigned
                 End Select
                 ' Despite the naming, this field refers to the Dedicated Plant Field 
-                amcDetails.CurrentFieldValue(Schema.View.Connectivity.Fields.CableSpeed.ToString, False, False, False) = dedicatedPlantDefault
+                amcDetails.CurrentFieldValue(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString, False, False, False) = dedicatedPlantDefault
             End If
 
 
@@ -456,9 +456,9 @@ Partial Public Class FacilitiesConnectivityControl
         ' Nothing to apply unless both the GUID and the field were supplied.
         If _AdditionalRecordGuid = Nothing OrElse _AdditionalAssField = Nothing Then Exit Sub
         For Each item In DataViewModel.Data.ItemList
-            If _AdditionalAssField = Schema.Assignment.Fields.as5300Set Then
+            If _AdditionalAssField = Schema.Assignment.Fields.AS5300SetGUID Then
                 item.AssignmentWrapper.DTO.AS5300SetGUID = _AdditionalRecordGuid
-            ElseIf _AdditionalAssField = Schema.Assignment.Fields.CiscoSet Then
+            ElseIf _AdditionalAssField = Schema.Assignment.Fields.CiscoSetGUID Then
                 item.AssignmentWrapper.DTO.CiscoSetGUID = _AdditionalRecordGuid
             End If
             ' Both the wrapper and the item are flagged so that every item carries the extra set
@@ -612,7 +612,7 @@ Partial Public Class FacilitiesConnectivityControl
 
         'Using copy we have to clear the constraints
         dtTerminalDisplay.Constraints.Clear()
-        dtTerminalDisplay.PrimaryKey = New DataColumn() {dtTerminalDisplay.Columns(schCrossTerminal.Fn(Schema.View.ConnectivityTerminalList.Fields.TerminalLinkGUID))}
+        dtTerminalDisplay.PrimaryKey = New DataColumn() {dtTerminalDisplay.Columns(schCrossTerminal.Fn(Schema.View.ConnectivityTerminalList.Fields.GUID))}
 
         'Adding terminal display data
         dsDisplay.Tables.Add(dtTerminalDisplay)
@@ -623,10 +623,10 @@ Partial Public Class FacilitiesConnectivityControl
         ' The key is the terminal plus path pair, but the extra unique constraint on
         ' ConnectionPath alone means a path may appear only once across all terminals. A repeated
         ' path makes the Copy data fail to load here.
-        dtPathDisplay.PrimaryKey = New DataColumn() {dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.TerminalLinkGUID)), dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.ConnectionPath))}
+        dtPathDisplay.PrimaryKey = New DataColumn() {dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.CrossTerminalGUID)), dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.ConnectionPathGUID))}
         dtPathDisplay.Constraints.Add(
             New UniqueConstraint("UniqueConnectionPath",
-                                 dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.ConnectionPath)))
+                                 dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.ConnectionPathGUID)))
             )
 
         'Adding the path display data
@@ -634,8 +634,8 @@ Partial Public Class FacilitiesConnectivityControl
 
         'Establish the relationship between the path and terminal data. 
         Dim drCrossTerminalCrossPath As New DataRelation(schCrossPath.ViewName,
-                                                         dtTerminalDisplay.Columns(schCrossTerminal.Fn(Schema.View.ConnectivityTerminalList.Fields.TerminalLinkGUID)),
-                                                         dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.TerminalLinkGUID)))
+                                                         dtTerminalDisplay.Columns(schCrossTerminal.Fn(Schema.View.ConnectivityTerminalList.Fields.GUID)),
+                                                         dtPathDisplay.Columns(schCrossPath.Fn(Schema.View.ConnectivityPathList.Fields.CrossTerminalGUID)))
 
         ' Adding the relation also creates a foreign key on the path table, so a path row whose
         ' TerminalLinkGUID has no terminal row makes this Add throw.

@@ -31,8 +31,8 @@ Partial Public Class FacilitiesConnectivityControl
 
     Private Sub LoadDetails_SetGridProperties(ByVal dsCrossList As DataSet, ByVal dsCross As DataSet, ByVal schCrossTerminal As Common.Schema.View.ConnectivityTerminalList, ByVal schCrossPath As Common.Schema.View.ConnectivityPathList)
         With amcDetails.TheGrid.Rows.Band
-            LoadDetails_SetGridProperties_SetColumn(.Columns, Common.Schema.View.Connectivity.Fields.BuildingDisplayName.ToString, 120)
-            LoadDetails_SetGridProperties_SetColumn(.Columns, Common.Schema.View.Connectivity.Fields.BuildingPhysicalName.ToString, 120)
+            LoadDetails_SetGridProperties_SetColumn(.Columns, Common.Schema.View.Connectivity.Fields.SiteGUID.ToString, 120)
+            LoadDetails_SetGridProperties_SetColumn(.Columns, Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString, 120)
         End With
 
         ' The amcDetails column widths above are applied even when the cross grid has no layout.
@@ -295,41 +295,41 @@ Partial Public Class FacilitiesConnectivityControl
             ' The DedicatedPlantUnitGuid column holds a DedicatedPlant value, not a Guid. This is
             ' the edited value, used at the end to decide whether the current record keeps its
             ' configured set.
-            Dim DedicatedPlantExisting As DTO.Table.CrossConnect.DedicatedPlant = CType(dsCross.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPlantUnitGuid.ToString), DTO.Table.CrossConnect.DedicatedPlant)
+            Dim DedicatedPlantExisting As DTO.Table.CrossConnect.DedicatedPlant = CType(dsCross.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Dedicated_Plant.ToString), DTO.Table.CrossConnect.DedicatedPlant)
             ' When a new connectivity is requested, a copy of the record as it was loaded is saved
             ' first. The edited record then gets a fresh Guid, so it is saved as a separate
             ' record.
             If createNewConnectivity Then
                 Dim dsClone As DataSet = dsCross.Copy()
-                Dim DedicatedPlantOriginal As DTO.Table.CrossConnect.DedicatedPlant = CType(dsCross.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPlantUnitGuid.ToString, DataRowVersion.Original), DTO.Table.CrossConnect.DedicatedPlant)
+                Dim DedicatedPlantOriginal As DTO.Table.CrossConnect.DedicatedPlant = CType(dsCross.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Dedicated_Plant.ToString, DataRowVersion.Original), DTO.Table.CrossConnect.DedicatedPlant)
                 Dim CrossConnectItemData As New ModelState("Connectivity.UPDATE")
                 ' The split-off copy is detached from any parent connectivity.
                 dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ParentConnectivityGuid.ToString) = DBNull.Value
                 ' A NotDedicated or Dedicated original has no configured set, so the copy carries
                 ' no port.
-                If DTO.Table.CrossConnect.DedicatedPlant.NotDedicated = DedicatedPlantOriginal OrElse DedicatedPlantOriginal = DTO.Table.CrossConnect.DedicatedPlant.Dedicated Then
-                    dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString) = DBNull.Value
-                ElseIf DTO.Table.CrossConnect.DedicatedPlant.Plant = DedicatedPlantOriginal Then
-                    Dim SelectedValue As Guid = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString, DataRowVersion.Original))
-                    Dim ConfiguredSetUnitGuid As Guid = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString))
+                If DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated = DedicatedPlantOriginal OrElse DedicatedPlantOriginal = DTO.Table.CrossConnect.DedicatedPlant.Dedicated Then
+                    dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString) = DBNull.Value
+                ElseIf DTO.Table.CrossConnect.DedicatedPlant.Dedicated_With_Port = DedicatedPlantOriginal Then
+                    Dim SelectedValue As Guid = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString, DataRowVersion.Original))
+                    Dim ConfiguredSetUnitGuid As Guid = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString))
                     ' For a Plant original, if the configured set is unchanged, the old and new
                     ' records would hold the same port. The old record loses the port and becomes
                     ' NotDedicated. For example, if the original and current sets are both X, the
                     ' copy gets null and NotDedicated, and the new record keeps X.
                     If SelectedValue = ConfiguredSetUnitGuid Then 'Port conflict
-                        DisplayMessage.Show("Previous Dedicated Plant and current Configured Set cannot both share same port. " & vbCrLf & vbCrLf & "Port will be removed from old Dedicated Plant and old Dedicated Plant type will be changed to " & DTO.Table.CrossConnect.DedicatedPlant.NotDedicated.ToString & ".", "Port conflict.", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString) = DBNull.Value
-                        DedicatedPlantOriginal = DTO.Table.CrossConnect.DedicatedPlant.NotDedicated
+                        DisplayMessage.Show("Previous Dedicated Plant and current Configured Set cannot both share same port. " & vbCrLf & vbCrLf & "Port will be removed from old Dedicated Plant and old Dedicated Plant type will be changed to " & DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated.ToString & ".", "Port conflict.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString) = DBNull.Value
+                        DedicatedPlantOriginal = DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated
                     Else
                         ' The configured set differs here, so the copy keeps the port it had when
                         ' loaded.
-                        dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString) = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString, DataRowVersion.Original))
+                        dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString) = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString, DataRowVersion.Original))
                     End If
                 End If
                 ' These fields are reset to their Original row version, so the copy shows the
                 ' pre-edit values while dsCross keeps the edits.
-                dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.BuildingPhysicalName.ToString) = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.BuildingPhysicalName.ToString, DataRowVersion.Original))
-                dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPlantUnitGuid.ToString) = DedicatedPlantOriginal
+                dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString) = GuidHelper.ObjectToGuid(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString, DataRowVersion.Original))
+                dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlantOriginal
                 dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.PerformBy.ToString) = CStr(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.PerformBy.ToString, DataRowVersion.Original))
                 dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Plan.ToString) = CStr(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Plan.ToString, DataRowVersion.Original))
                 dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Working.ToString) = CStr(dsClone.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.Working.ToString, DataRowVersion.Original))
@@ -343,8 +343,8 @@ Partial Public Class FacilitiesConnectivityControl
             End If
             ' Only a Plant record keeps a configured set. For the other two types the port is
             ' cleared before saving.
-            If DTO.Table.CrossConnect.DedicatedPlant.NotDedicated = DedicatedPlantExisting OrElse DedicatedPlantExisting = DTO.Table.CrossConnect.DedicatedPlant.Dedicated Then
-                dsCross.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.ConfiguredSetUnitGuid.ToString) = DBNull.Value
+            If DTO.Table.CrossConnect.DedicatedPlant.Not_Dedicated = DedicatedPlantExisting OrElse DedicatedPlantExisting = DTO.Table.CrossConnect.DedicatedPlant.Dedicated Then
+                dsCross.Tables(0).Rows(0).Item(Common.Schema.View.Connectivity.Fields.DedicatedPortGUID.ToString) = DBNull.Value
             End If
             If amcDetails.Save("Connectivity.UPDATE", False, True) Then
                 'Before we accept changes, we have to clean up the new record template if need be
@@ -432,8 +432,8 @@ Partial Public Class FacilitiesConnectivityControl
                         Return False
                     End If
                 End If
-                Dim destBuildingCell As UltraGridCell = uGrid.Rows(uGrid.Rows.Count - 1).Cells(Common.Schema.View.ConnectivityTerminalList.Fields.DestinationPhysicalGuid.ToString)
-                Dim destTerminalCell As UltraGridCell = uGrid.Rows(uGrid.Rows.Count - 1).Cells(Common.Schema.View.ConnectivityTerminalList.Fields.DestinationTerminalGuid.ToString)
+                Dim destBuildingCell As UltraGridCell = uGrid.Rows(uGrid.Rows.Count - 1).Cells(Common.Schema.View.ConnectivityTerminalList.Fields.BuildingGUID.ToString)
+                Dim destTerminalCell As UltraGridCell = uGrid.Rows(uGrid.Rows.Count - 1).Cells(Common.Schema.View.ConnectivityTerminalList.Fields.TerminalGUID.ToString)
                 ' Only the last top-level row is checked. If both its destination building and
                 ' terminal are empty and it has no child rows, it is removed without a prompt.
                 ' That removal counts as passing.
@@ -496,10 +496,10 @@ Partial Public Class FacilitiesConnectivityControl
     End Sub
 
     Private Sub amcDetails_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcDetails.GridAfterCellUpdate
-        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingDisplayName.ToString Then
+        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.SiteGUID.ToString Then
             UpdateAMCBuildingDropdownIfNeeded(e.Cell.Row, True)
         End If
-        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingPhysicalName.ToString Then
+        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString Then
             UpdateAMCDirectoryBuildingName(e.Cell.Row)
         End If
 
@@ -516,7 +516,7 @@ Partial Public Class FacilitiesConnectivityControl
     End Sub
 
     Private Sub amcDetails_GridBeforeCellActivate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) Handles amcDetails.GridBeforeCellActivate
-        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingPhysicalName.ToString Then
+        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString Then
             UpdateAMCBuildingDropdownIfNeeded(e.Cell.Row, False)
         ElseIf e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.TerminalName.ToString Then
 
@@ -530,7 +530,7 @@ Partial Public Class FacilitiesConnectivityControl
     End Sub
 
     Private Sub amcDetails_GridBeforeCellListDropDown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) Handles amcDetails.GridBeforeCellListDropDown
-        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingPhysicalName.ToString Then
+        If e.Cell.Column.Key = Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString Then
             ' The building list does not open when it cannot be prepared for this row.
             If UpdateAMCBuildingDropdownIfNeeded(e.Cell.Row, False) = False Then
                 e.Cancel = True

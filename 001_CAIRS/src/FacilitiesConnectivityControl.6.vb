@@ -13,6 +13,7 @@ Imports System.Drawing.Printing
 Imports Unique.CAIRS.Common
 Imports Unique.Utilities
 Imports Unique.Utilities.BaseClass
+Imports Unique.Utilities.GuidHelper
 Imports Unique.CAIRS
 Imports Unique.Base
 Imports Microsoft.SqlServer.MessageBox
@@ -35,10 +36,10 @@ Partial Public Class FacilitiesConnectivityControl
             Dim colConnectivityGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityTerminalList.Fields.GUID.ToString)
             colConnectivityGUID.Value = System.Guid.NewGuid()
 
-            Dim colParentGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityTerminalList.Fields.ConnectivityGUID.ToString)
+            Dim colParentGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityTerminalList.Fields.CrossConnectGUID.ToString)
             colParentGUID.Value = amcDetails.CurrentFieldValue("GUID", True, False, False)
 
-            Dim colName As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityTerminalList.Fields.Name.ToString)
+            Dim colName As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityTerminalList.Fields.Position.ToString)
             Dim dsDisplayData As DataSet = uGrid.DataSource
             Dim dtConnectivityTerminalList = dsDisplayData.Tables("ConnectivityTerminalList")
 
@@ -87,7 +88,7 @@ Partial Public Class FacilitiesConnectivityControl
             Dim tlRow As UltraGridRow = e.Row.ParentRow
 
             'Compute counter
-            Dim colName As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.Name.ToString)
+            Dim colName As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.Position.ToString)
             ' Numbers the path rows 1 to n, skipping deleted rows. For example, names 1, 3, 4 are
             ' renumbered to 1, 2, 3.
             colName.Value = tlRow.ChildBands(e.Row.Band.Key).Rows.Count
@@ -96,20 +97,20 @@ Partial Public Class FacilitiesConnectivityControl
             Dim counter As Int16 = 1
             For Each row As UltraGridRow In tlRow.ChildBands(e.Row.Band.Key).Rows
                 If row.IsDataRow AndAlso Not row.IsDeleted Then
-                    Dim currentCounter As Int16 = row.Cells(Schema.View.ConnectivityPathList.Fields.Name.ToString).Value
+                    Dim currentCounter As Int16 = row.Cells(Schema.View.ConnectivityPathList.Fields.Position.ToString).Value
                     If currentCounter <> counter Then
-                        row.Cells(Schema.View.ConnectivityPathList.Fields.Name.ToString).Value = counter
+                        row.Cells(Schema.View.ConnectivityPathList.Fields.Position.ToString).Value = counter
                     End If
                     counter = counter + 1
                 End If
             Next
 
             'Set the GUIDs
-            Dim colConnectivityGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.ConnectivityGUID.ToString)
+            Dim colConnectivityGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.CrossConnectGUID.ToString)
             colConnectivityGUID.Value = amcDetails.CurrentFieldValue("GUID", True, False, False)
 
             Dim terminalListGUID As UltraGridCell = tlRow.Cells("GUID")
-            Dim colTerminalListGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.TerminalListGUID.ToString)
+            Dim colTerminalListGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.CrossTerminalGUID.ToString)
             colTerminalListGUID.Value = terminalListGUID.Value
 
             Dim colGUID As UltraGridCell = e.Row.Cells(Schema.View.ConnectivityPathList.Fields.GUID.ToString)
@@ -121,7 +122,7 @@ Partial Public Class FacilitiesConnectivityControl
             ' Every path row in a terminal group shares the first row's from-terminal list, value
             ' and tag.
             If existingUltraGridRow IsNot e.Row Then
-                Dim fromTerminalKey As String = Schema.View.ConnectivityPathList.Fields.FromTerminalGUID.ToString
+                Dim fromTerminalKey As String = Schema.View.ConnectivityPathList.Fields.ConnectionGUID.ToString
                 e.Row.Cells(fromTerminalKey).ValueList = existingUltraGridRow.Cells(fromTerminalKey).ValueList
                 e.Row.Cells(fromTerminalKey).Value = existingUltraGridRow.Cells(fromTerminalKey).Value
                 e.Row.Cells(fromTerminalKey).Tag = existingUltraGridRow.Cells(fromTerminalKey).Tag
@@ -135,7 +136,7 @@ Partial Public Class FacilitiesConnectivityControl
 
         Else
             ' Reached only for a band other than the two handled above.
-            Unique.Utilities.DisplayMessage.Show("System error.  Unknown cross connection information type.  Please contact your administrator and report this problem.", "Internal error")
+            DisplayMessage.Show("System error.  Unknown cross connection information type.  Please contact your administrator and report this problem.", "Internal error")
         End If
 
     End Sub
@@ -177,7 +178,7 @@ Partial Public Class FacilitiesConnectivityControl
     Private Function ShowDeleteWarningShouldCancelEdit(ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) As Boolean
         ' The default button is Cancel, so pressing Enter keeps the value. Returns True when the
         ' user cancels.
-        If Unique.Utilities.DisplayMessage.Show("Changing this value will cause all rows below this row to be deleted.", "Delete Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then
+        If DisplayMessage.Show("Changing this value will cause all rows below this row to be deleted.", "Delete Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then
             e.Cancel = True
             Return True
         End If
@@ -256,7 +257,7 @@ Partial Public Class FacilitiesConnectivityControl
 
             If Not UpdateBuildingDropdown(e.Cell, False) Then e.Cancel = True
 
-        ElseIf e.Cell.Column.Key = Schema.View.ConnectivityPathList.Fields.FromTerminalGUID.ToString Then
+        ElseIf e.Cell.Column.Key = Schema.View.ConnectivityPathList.Fields.ConnectionGUID.ToString Then
 
             ' Only the top path row of a group chooses the from-terminal. Later rows copy it when
             ' inserted.
@@ -273,7 +274,7 @@ Partial Public Class FacilitiesConnectivityControl
 
                     Dim nextToLastRow As UltraGridRow = parentRow.ParentCollection(parentRow.Index + 1)
 
-                    If Unique.Utilities.DisplayMessage.ShowMessage("Changing this value requires that all rows below this one be deleted.", MsgBoxStyle.OkCancel, Nothing) = MsgBoxResult.Cancel Then
+                    If DisplayMessage.ShowMessage("Changing this value requires that all rows below this one be deleted.", MsgBoxStyle.OkCancel, Nothing) = MsgBoxResult.Cancel Then
                         e.Cancel = True
                         Exit Sub
                     Else
@@ -343,7 +344,7 @@ Partial Public Class FacilitiesConnectivityControl
             If rowToDelete.HasChild Then
                 If bHasShownDeleteWarning = False Then
 
-                    If Unique.Utilities.DisplayMessage.Show("Changing or deleting this value will cause all rows below this row to be deleted.", "Delete Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then
+                    If DisplayMessage.Show("Changing or deleting this value will cause all rows below this row to be deleted.", "Delete Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then
                         e.Cancel = True
                         Exit Sub
                     Else
@@ -364,7 +365,7 @@ Partial Public Class FacilitiesConnectivityControl
 
                     If rowToDelete.ParentRow.ParentCollection.Count - 1 > rowToDelete.ParentRow.Index Then
 
-                        If Unique.Utilities.DisplayMessage.Show("This is the last connection path row in this group.  Changing or deleting this value will cause all rows below this row to be deleted.", "Delete Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then
+                        If DisplayMessage.Show("This is the last connection path row in this group.  Changing or deleting this value will cause all rows below this row to be deleted.", "Delete Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then
                             e.Cancel = True
                             Exit Sub
                         Else
@@ -400,7 +401,7 @@ Partial Public Class FacilitiesConnectivityControl
 
             ' The total counts dependents plus selected rows. Selecting the second of four
             ' terminal rows, where that row has no path rows, gives 2 + 1 = 3.
-            If Unique.Utilities.DisplayMessage.Show("You are about to delete " & (dependentDeletes.Count + arrRowsToBeDeleted.Count) & " rows", "Delete notification", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then
+            If DisplayMessage.Show("You are about to delete " & (dependentDeletes.Count + arrRowsToBeDeleted.Count) & " rows", "Delete notification", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
                 Exit Sub
             End If
@@ -509,7 +510,7 @@ Partial Public Class FacilitiesConnectivityControl
                 ' a connection group that has not yet had the GUID populated for it's child
                 ' rows for the connection path they span.
 
-                Dim connectionGroupGUID As Guid = ObjectToGuid(e.Row.Cells(Schema.View.ConnectivityPathList.Fields.FromTerminalGUID.ToString).Value)
+                Dim connectionGroupGUID As Guid = ObjectToGuid(e.Row.Cells(Schema.View.ConnectivityPathList.Fields.ConnectionGUID.ToString).Value)
 
                 ' Neither a path nor a group is set, so there is nothing to open.
                 If connectionGroupGUID = Guid.Empty Then
@@ -544,7 +545,7 @@ Partial Public Class FacilitiesConnectivityControl
             ' if it is not disposed.
             If bShowFormsDisposed = False Then frmConnectionPath.Dispose()
         Catch ex As Exception
-            Unique.Utilities.DisplayMessage.ShowErrorForm(Me.FindForm, ex, ExceptionMessageBoxSymbol.Error, "")
+            DisplayMessage.ShowErrorForm(Me.FindForm, ex, ExceptionMessageBoxSymbol.Error, "")
         End Try
     End Sub
 
@@ -561,7 +562,7 @@ Partial Public Class FacilitiesConnectivityControl
             ' See the above comment.
             If bShowFormsDisposed = False Then frmBuilding.Dispose()
         Catch ex As Exception
-            Unique.Utilities.DisplayMessage.ShowErrorForm(Me.FindForm, ex, ExceptionMessageBoxSymbol.Error, "")
+            DisplayMessage.ShowErrorForm(Me.FindForm, ex, ExceptionMessageBoxSymbol.Error, "")
         End Try
     End Sub
 
@@ -634,7 +635,7 @@ Partial Public Class FacilitiesConnectivityControl
 
             Dim colSiteGUID_Name As String = Schema.View.Connectivity.Fields.SiteGUID.ToString
             Dim colBuildingGUID_Name As String = Schema.View.Connectivity.Fields.BuildingGUID.ToString
-            Dim colBuildingName_Name As String = Schema.View.Connectivity.Fields.BuildingName.ToString
+            Dim colBuildingName_Name As String = Schema.View.Connectivity.Fields.Directory_Building_Name.ToString
 
             Dim colSiteGUID As UltraGridCell = amcRow.Cells(colSiteGUID_Name)
             Dim colBuildingGUID As UltraGridCell = amcRow.Cells(colBuildingGUID_Name)
@@ -705,7 +706,7 @@ Partial Public Class FacilitiesConnectivityControl
 
         Catch exc As Exception
 
-            Unique.Utilities.DisplayMessage.ShowErrorForm(Me.FindForm, exc, ExceptionMessageBoxSymbol.Error, "")
+            DisplayMessage.ShowErrorForm(Me.FindForm, exc, ExceptionMessageBoxSymbol.Error, "")
 
         End Try
 
@@ -722,7 +723,7 @@ Partial Public Class FacilitiesConnectivityControl
 
         Try
             Dim colBuildingGUID_Name As String = Schema.View.Connectivity.Fields.BuildingGUID.ToString
-            Dim colBuildingName_Name As String = Schema.View.Connectivity.Fields.BuildingName.ToString
+            Dim colBuildingName_Name As String = Schema.View.Connectivity.Fields.Directory_Building_Name.ToString
 
             Dim colBuildingGUID As UltraGridCell = amcRow.Cells(colBuildingGUID_Name)
             Dim colBuildingName As UltraGridCell = amcRow.Cells(colBuildingName_Name)
@@ -747,7 +748,7 @@ Partial Public Class FacilitiesConnectivityControl
             End If
 
         Catch exc As Exception
-            Unique.Utilities.DisplayMessage.ShowErrorForm(Me.FindForm, exc, ExceptionMessageBoxSymbol.Error, "")
+            DisplayMessage.ShowErrorForm(Me.FindForm, exc, ExceptionMessageBoxSymbol.Error, "")
 
         End Try
 

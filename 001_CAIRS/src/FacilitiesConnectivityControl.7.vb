@@ -33,6 +33,7 @@ Imports Unique.Utilities.ModelDef.Schema
 Imports Unique.Utilities.GlobalDef.StringDef
 Imports Unique.Utilities.ModelData.View
 Imports Unique.CAIRS.API
+Imports ModelDef = Unique.CAIRS.Common.StateItems
 
 Partial Public Class FacilitiesConnectivityControl
     Inherits System.Windows.Forms.UserControl
@@ -56,11 +57,11 @@ Partial Public Class FacilitiesConnectivityControl
     ''' <returns>True if the building was updated successfully or if it was already loaded, false if terminated not completed</returns>
     Private Function UpdateBuildingDropdown(ByVal buildingCell As Infragistics.Win.UltraWinGrid.UltraGridCell, Optional ByVal currentBuildingGuidShouldExist As Boolean = False) As Boolean
         Dim ms As New Unique.Utilities.ModelState("Connectivity.UPDATE.GETDROPDOWN")
-        ms.HashTable.Add(ModelDef.Field_Name, ConnectivityTerminalList.Fields.BuildingGUID.ToString)
+        ms.HashTable.Add(ModelDef.FieldName, ConnectivityTerminalList.Fields.BuildingGUID.ToString)
 
         Dim cellGUID As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(buildingCell.Row.Cells(ConnectivityTerminalList.Fields.SiteGUID.ToString).Value)
 
-        ms.HashTable(ModelDef.Site_GUID) = cellGUID
+        ms.HashTable(ModelDef.SiteGuid) = cellGUID
 
         Dim newTag As String = cellGUID.ToString
 
@@ -141,7 +142,7 @@ Partial Public Class FacilitiesConnectivityControl
                         ' The terminal value is looked up in the pick list's BuildingGUID column.
                         ' This is the same column the terminal dropdown uses as its value member
                         ' when it is built from this list below.
-                        selectedRows = dsReturned.Tables("DropDown_" & titleField.ColumnName).Select(Unique.Utilities.ADOMod.SQLExpr(ConnectivityBuildingPickList.Fields.BuildingGUID.ToString, terminalCellCurValue.ToString, True, "=", False, "", True))
+                        selectedRows = dsReturned.Tables("DropDown_" & titleField.ColumnName).Select(Unique.Utilities.ADOMod.SQLExpr(ConnectivityBuildingPickList.Fields.TerminalGUID.ToString, terminalCellCurValue.ToString, True, "=", False, "", True))
                     End If
 
                     If selectedRows.Length = 0 Then
@@ -300,7 +301,7 @@ Partial Public Class FacilitiesConnectivityControl
                     If buildingGuid = Guid.Empty Then
                         ' The blank entry gets an empty BuildingGUID because that column becomes
                         ' the terminal dropdown's value member below.
-                        buildingRow(ConnectivityBuildingPickList.Fields.BuildingGUID.ToString) = Guid.Empty
+                        buildingRow(ConnectivityBuildingPickList.Fields.TerminalGUID.ToString) = Guid.Empty
                     Else 'It was not empty, so is a leftover from the original dropdown list, meaning it's no longer selectable.
                         buildingRow.Delete()
                     End If
@@ -311,7 +312,7 @@ Partial Public Class FacilitiesConnectivityControl
             tableLocal.AcceptChanges()
 
             Dim terminalBuildingDropdown As New DropdownSearch
-            terminalBuildingDropdown.SetDataBinding(tableLocal, ConnectivityBuildingPickList.Fields.BuildingGUID.ToString, ConnectivityBuildingPickList.Fields.CloseText.ToString)
+            terminalBuildingDropdown.SetDataBinding(tableLocal, ConnectivityBuildingPickList.Fields.TerminalGUID.ToString, ConnectivityBuildingPickList.Fields.Terminal_Name.ToString)
             terminalCell.ValueList = terminalBuildingDropdown
 
             terminalCell.Tag = buildingCellCurValue
@@ -319,7 +320,7 @@ Partial Public Class FacilitiesConnectivityControl
                 ' The selected index belongs to the building list before filtering, so the value
                 ' is read from tableCurrent; in tableLocal the rows have shifted after the
                 ' deletes. Index 0 is the leading blank entry and is skipped.
-                Dim value As Object = tableCurrent.Rows(buildingCell.ValueList.SelectedItemIndex).Item(ConnectivityBuildingPickList.Fields.BuildingGUID.ToString)
+                Dim value As Object = tableCurrent.Rows(buildingCell.ValueList.SelectedItemIndex).Item(ConnectivityBuildingPickList.Fields.TerminalGUID.ToString)
                 If Not value Is DBNull.Value Then
                     terminalCell.Value = value
                 End If
@@ -329,7 +330,7 @@ Partial Public Class FacilitiesConnectivityControl
             ' The top row has no preceding row to narrow from, so the full terminal list for the
             ' building is requested from the server.
             ms = New ModelState("Connectivity.UPDATE.GETDROPDOWN")
-            ms.HashTable.Add(ModelDef.Field_Name, ConnectivityTerminalList.Fields.TerminalGUID.ToString)
+            ms.HashTable.Add(ModelDef.FieldName, ConnectivityTerminalList.Fields.TerminalGUID.ToString)
             ms.HashTable.Add(ModelDef.GUID, buildingCellCurValue)
 
 
@@ -388,14 +389,14 @@ Partial Public Class FacilitiesConnectivityControl
         End If
 
         Dim ms As New Unique.Utilities.ModelState("Connectivity.UPDATE.GETDROPDOWN")
-        ms.HashTable.Add(ModelDef.Field_Name, ConnectivityPathList.Fields.ConnectionGroupGUID.ToString)
+        ms.HashTable.Add(ModelDef.FieldName, ConnectivityPathList.Fields.ConnectionGUID.ToString)
         ms.HashTable.Add(ModelDef.GUID, cableGuid)
 
         If WinController.TransferControl(ms, Me.FindForm, True) Then
 
             Dim dsCurrent As DataSet = CType(uGrid.DataSource, DataSet)
             Dim dtCurrent As DataTable = dsCurrent.Tables("ConnectivityPathList")
-            Dim dcCurrent As DataColumn = dtCurrent.Columns(ConnectivityPathList.Fields.ConnectionGroupGUID.ToString)
+            Dim dcCurrent As DataColumn = dtCurrent.Columns(ConnectivityPathList.Fields.ConnectionGUID.ToString)
             Dim dsReturned As DataSet = CType(ms.HashTable(ModelDef.DataSet), DataSet)
 
             Displays.CheckForAndSetupDropdownIfFound(dcCurrent, dsReturned, uGrid, Nothing, cellConnectGroup)
@@ -428,7 +429,7 @@ Partial Public Class FacilitiesConnectivityControl
     ''' <returns>True if path dropdown was updated, false if not</returns>
     ''' <remarks>Segments those paths used by a terminal to between the terminal and the building housing that terminal</remarks>
     Private Function UpdateConnectionPathDropdown(ByVal pathCell As UltraGridCell) As Boolean
-        Dim fieldConnectionGroup As String = ConnectivityPathList.Fields.ConnectionGroupGUID.ToString
+        Dim fieldConnectionGroup As String = ConnectivityPathList.Fields.ConnectionGUID.ToString
         Dim fieldPathGuid As String = ConnectivityPathList.Fields.InPathGUID.ToString
         Dim fieldConnectionType As String = ConnectivityPathList.Fields.ConnectionType.ToString
 
@@ -454,7 +455,7 @@ Partial Public Class FacilitiesConnectivityControl
         Dim ms As New Unique.Utilities.ModelState("Connectivity.UPDATE.GETDROPDOWN")
         Dim connectGroupGuid As Guid = CType(cellConnectionGroup.Value, Guid)
 
-        ms.HashTable.Add(ModelDef.Field_Name, ConnectivityPathList.Fields.ConnectionPathGUID.ToString)
+        ms.HashTable.Add(ModelDef.FieldName, ConnectivityPathList.Fields.ConnectionPathGUID.ToString)
         ms.HashTable.Add(ModelDef.GUID, connectGroupGuid)
         ms.HashTable.Add(ModelDef.CrossConnectGUID, Me.amcDetails.CurrentFieldValue("GUID", True, False, False))
 
@@ -465,8 +466,8 @@ Partial Public Class FacilitiesConnectivityControl
         Dim fnTerminalGUID As String = tblUpstreamTerminal.Fn(ConnectivityTerminalList.Fields.TerminalGUID)
         Dim fnBuildingGUID As String = tblUpstreamTerminal.Fn(ConnectivityTerminalList.Fields.BuildingGUID)
 
-        ms.HashTable.Item(CrossConnect_NextBuildingGUID) = GuidHelper.ObjectToGuid(nextBuilding.Cells(fnBuildingGUID).Value)
-        ms.HashTable.Item(CrossConnect_NextTerminalGUID) = GuidHelper.ObjectToGuid(nextBuilding.Cells(fnTerminalGUID).Value)
+        ms.HashTable.Item(ModelDef.CrossConnect.NextBuildingGUID) = GuidHelper.ObjectToGuid(nextBuilding.Cells(fnBuildingGUID).Value)
+        ms.HashTable.Item(ModelDef.CrossConnect.NextTerminalGUID) = GuidHelper.ObjectToGuid(nextBuilding.Cells(fnTerminalGUID).Value)
 
         Dim terminalGUID As Guid = GetParentTerminalRowGuidForPathCell(pathCell, ConnectivityTerminalList.Fields.TerminalGUID)
         ms.HashTable.Add(ModelDef.TerminalGUID, terminalGUID)
@@ -522,7 +523,7 @@ Partial Public Class FacilitiesConnectivityControl
 
         ' When the group cell has no DropdownSearch, Guid.Empty is used as the next terminal part
         ' of the key.
-        Dim nextTerminalGuid As Guid = If(DD Is Nothing, Guid.Empty, GuidHelper.ObjectToGuid(DD.ValueInSelectedRow(tblNextTerminal.Fn(ConnectivityConnectionPickList.Fields.NextTerminalGUID))))
+        Dim nextTerminalGuid As Guid = If(DD Is Nothing, Guid.Empty, GuidHelper.ObjectToGuid(DD.ValueInSelectedRow(tblNextTerminal.Fn(ConnectivityConnectionPickList.Fields.TerminalGUID))))
         Dim cableGuid As Guid = GuidHelper.ObjectToGuid(cellCable.Value)
 
         Return GetConnectionPathTag(cableGuid, nextTerminalGuid)

@@ -237,8 +237,8 @@ Partial Public Class FacilitiesConnectivityControl
     Public Property DedicatedPlantType() As DedicatedPlant
         Get
             Dim helper As New Helpers.Facilities.Connectivity(Me.amcDetails.DisplayData)
-            ' With no first row, the getter reports DedicatedPlant.None.
-            If Not helper.SetCurrentRowToFirstRow Then Return DedicatedPlant.None
+            ' With no first row, the getter reports DedicatedPlant.Unassigned.
+            If Not helper.SetCurrentRowToFirstRow Then Return DedicatedPlant.Unassigned
             Return helper.DedicatedPlant
         End Get
         Set(ByVal value As DedicatedPlant)
@@ -402,8 +402,8 @@ Partial Public Class FacilitiesConnectivityControl
                     ' declined plant is not left on the current record.
                     If hlpCurrent.CurrentRow.RowState <> DataRowState.Unchanged Then
                         'At this point, we know this is a new record that was not saved but had a value for the port. This value was undone. 
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortDirectoryNumber.ToString) = ""
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.Unassigned
                     End If
                 End If
             End If
@@ -501,8 +501,8 @@ Partial Public Class FacilitiesConnectivityControl
                         If strResponse = "Cancel" OrElse strResponse = String.Empty Then
                             'The user refuses to change the physical type. Return now.
                             If hlpCurrent.CurrentRow.RowState <> DataRowState.Unchanged Then
-                                Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                                Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
+                                Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortDirectoryNumber.ToString) = ""
+                                Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.Unassigned
                             End If
                             Exit Sub
                         End If
@@ -568,13 +568,13 @@ Partial Public Class FacilitiesConnectivityControl
                 ' differ only in whose row state decides whether anything was edited.
                 If hlpCurrent.CurrentRow Is Nothing Then
                     If hlpNew.CurrentRow.RowState <> DataRowState.Unchanged Then
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortDirectoryNumber.ToString) = ""
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.Unassigned
                     End If
                 Else
                     If hlpCurrent.CurrentRow.RowState <> DataRowState.Unchanged Then
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortNumber.ToString) = ""
-                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.None
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.PortDirectoryNumber.ToString) = ""
+                        Me.amcDetails.DisplayTable.Rows(0)(Schema.View.Connectivity.Fields.Dedicated_Plant.ToString) = DedicatedPlant.Unassigned
                     End If
                 End If
                 boolStop = True

@@ -152,13 +152,13 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
         ' either Completed or Cancelled.
         Select Case CurrentOrderFilter
             Case OrderFilterOptions.Active
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.Active), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open), DbType.Byte, "", SimpleSqlFunctionType.None))
             Case OrderFilterOptions.Closed
                 grp = New Group(SearchOperator.[Or])
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.Completed), DbType.Byte, "", SimpleSqlFunctionType.None))
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.Cancelled), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.Complete), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.Cancelled), DbType.Byte, "", SimpleSqlFunctionType.None))
             Case OrderFilterOptions.Held
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.OnHold), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.OnHold), DbType.Byte, "", SimpleSqlFunctionType.None))
             Case OrderFilterOptions.All
                 'Dont do anything. This adds no filters to the whole data set
             Case OrderFilterOptions.PastDue
@@ -272,13 +272,13 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
 
         Select Case CurrentTroubleFilter
             Case TroubleFilterOptions.Active
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.Active), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open), DbType.Byte, "", SimpleSqlFunctionType.None))
             Case TroubleFilterOptions.Closed
                 grp = New Group(SearchOperator.[Or])
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.Completed), DbType.Byte, "", SimpleSqlFunctionType.None))
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.Cancelled), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.Complete), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.Cancelled), DbType.Byte, "", SimpleSqlFunctionType.None))
             Case TroubleFilterOptions.Held
-                grp.AddItemToSearch(New Item(fldName, "=", CByte(WorkOrderStatus.OnHold), DbType.Byte, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(fldName, "=", CByte(Unique.DTO.Table.WorkOrderMain.CurrentStatus.OnHold), DbType.Byte, "", SimpleSqlFunctionType.None))
             Case TroubleFilterOptions.All
                 'Dont do anything. This adds no filters to the whole data set
             Case TroubleFilterOptions.PastDue

@@ -6,6 +6,7 @@ Imports Unique.DTO.Table
 Imports Unique.CoreBase.ActionBase
 Imports Unique.CoreBase.Forms.Dialogs
 Imports Unique.CAIRS
+Imports Unique.Utilities
 
 Public Class FrmBillingAccountDetail
     Inherits CAIRS.FrmGenericEditDetails
@@ -37,7 +38,7 @@ Public Class FrmBillingAccountDetail
         ' when the "Use Funded Program" setting is on. The layout key then becomes, for example,
         ' "Official-FundedProgram", so layouts saved for the two pane sets stay apart.
         If m_accountType = Common.Schema.BillingAccount.Account_Type.Official Then
-            Dim blnUseFundedProgram As Boolean = SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
+            Dim blnUseFundedProgram As Boolean = Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
             Me.SetupOtherInfoPaneForOfficial(blnUseFundedProgram)
             If blnUseFundedProgram Then
                 strLayoutKey &= "-FundedProgram"
@@ -159,7 +160,7 @@ Public Class FrmBillingAccountDetail
         amcBillingAccount.DontRetrieveDropDown = strDontRetrieveDropDown
 
         'set the account type for the billing account
-        Me(Me.schBillAcct.Fn(Common.Schema.BillingAccount.Fields.AccountType, False), False, False) = CByte(m_accountType)
+        Me(Me.schBillAcct.Fn(Common.Schema.BillingAccount.Fields.Account_Type, False), False, False) = CByte(m_accountType)
 
         ' Each value is copied only when the incoming model state supplies it; otherwise the
         ' previous value is kept.
@@ -201,7 +202,7 @@ Public Class FrmBillingAccountDetail
 #Region " Common - Funded Program "
 
     Private Sub LoadFundedProgramRelatedData(ByVal detailRecordGuid As Guid)
-        Dim blnUseFundedProgram As Boolean = SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
+        Dim blnUseFundedProgram As Boolean = Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
         If blnUseFundedProgram = False Then
             Exit Sub
         End If
@@ -218,7 +219,7 @@ Public Class FrmBillingAccountDetail
     End Sub
 
     Private Function SaveFundedProgramRelatedData() As Boolean
-        Dim blnUseFundedProgram As Boolean = SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
+        Dim blnUseFundedProgram As Boolean = Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
 
         If blnUseFundedProgram = False Then
             Return True
@@ -264,7 +265,7 @@ Public Class FrmBillingAccountDetail
     End Function
 
     Private Function HasChangesFundedProgramRelatedData() As Boolean
-        Dim blnUseFundedProgram As Boolean = SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
+        Dim blnUseFundedProgram As Boolean = Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Use Funded Program", False)
 
         If blnUseFundedProgram = False Then
             Return False
@@ -483,13 +484,13 @@ Public Class FrmBillingAccountDetail
         If amcSubscriberInfo.TheGrid.ActiveCell IsNot Nothing Then
             amcSubscriberInfo.TheGrid.ActiveCell.Row.Update()
         End If
-        If amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Firstname, False)).Value.ToString.Trim.Length > 0 Then
+        If amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.First_Name, False)).Value.ToString.Trim.Length > 0 Then
             Return True
-        ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Lastname, False)).Value.ToString.Trim.Length > 0 Then
+        ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Last_Name, False)).Value.ToString.Trim.Length > 0 Then
             Return True
         ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.TelephoneNumber, False)).Value.ToString.Trim.Length > 0 Then
             Return True
-        ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.EMailAddress, False)).Value.ToString.Trim.Length > 0 Then
+        ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Email_Address, False)).Value.ToString.Trim.Length > 0 Then
             Return True
         Else
             Return False
@@ -528,16 +529,16 @@ Public Class FrmBillingAccountDetail
             ' -1 means initial load, and the type then comes from the record. Any other value is
             ' treated as an account type code.
             If currentCellValue = -1 Then 'initial load, no change in value'
-                If CInt(MyBase.amcDetails.CurrentFieldValue(sch.Fn(Common.Schema.BillingAccount.Fields.AccountType, False), True, False, False)) = CInt(Common.Schema.BillingAccount.Account_Type.Official) Then
-                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.OfficialAccount)
+                If CInt(MyBase.amcDetails.CurrentFieldValue(sch.Fn(Common.Schema.BillingAccount.Fields.Account_Type, False), True, False, False)) = CInt(Common.Schema.BillingAccount.Account_Type.Official) Then
+                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.Official_Account)
                 Else
-                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.UnofficialAccount)
+                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.UnOfficial_Account)
                 End If
             Else
                 If currentCellValue = Common.Schema.BillingAccount.Account_Type.Official Then
-                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.OfficialAccount)
+                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.Official_Account)
                 Else
-                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.UnofficialAccount)
+                    objModelState.HashTable.Add("AutoNumberType", AutoNumberSchema.Component.UnOfficial_Account)
                 End If
             End If
             WinController.TransferControl(objModelState)

@@ -701,7 +701,7 @@ Public Class FrmBillingAccountMain
                     row.Item(schAuthorizationCode.Fn(AuthorizationCode.Fields.BillingAccountGUID, False)) = GuidFieldValue
                     ' The new code is stored as the literal text "Auto" on a fresh GUID, tied to
                     ' this account.
-                    row.Item(schAuthorizationCode.Fn(AuthorizationCode.Fields.AuthorizationCode, False)) = "Auto"
+                    row.Item(schAuthorizationCode.Fn(AuthorizationCode.Fields.Authorization_Code, False)) = "Auto"
 
                     ds.Tables(0).Rows.Add(row)
 
@@ -837,7 +837,7 @@ Public Class FrmBillingAccountMain
         ' Lookup list windows are created fresh on every click and not cached. They use display
         ' option 0.
         Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Payment and Funding Types", 0)
-        Dim actions As New UniqueActionSet(New BillingAccountFundingType, ts.FormCaption)
+        Dim actions As New UniqueActionSet(New Unique.CAIRS.Common.Actions.BillingAccountFundingType, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
 
@@ -846,7 +846,7 @@ Public Class FrmBillingAccountMain
     Private Sub ShowPaymentMethod()
 
         Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Payment and Funding Methods", 0)
-        Dim actions As New UniqueActionSet(New BillingAccountFundingMethod, ts.FormCaption)
+        Dim actions As New UniqueActionSet(New Unique.CAIRS.Common.Actions.BillingAccountFundingMethod, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
 
@@ -855,7 +855,7 @@ Public Class FrmBillingAccountMain
     Private Sub ShowPaymentLocation()
 
         Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Payment and Funding Locations", 0)
-        Dim actions As New UniqueActionSet(New BillingAccountFundingLocation, ts.FormCaption)
+        Dim actions As New UniqueActionSet(New Unique.CAIRS.Common.Actions.BillingAccountFundingLocation, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
 
@@ -868,7 +868,7 @@ Public Class FrmBillingAccountMain
     Private Sub ShowManageStatusType()
 
         Dim ts As New ControlUtilities.UltraToolbar.ToolHelper("Account Status Change Types", 0)
-        Dim actions As New UniqueActionSet(New AccountStatusChangeType, ts.FormCaption)
+        Dim actions As New UniqueActionSet(New Unique.CAIRS.Common.Actions.AccountStatusChangeType, ts.FormCaption)
         Dim frm As New FrmGenericListMain(ts, actions)
         frm.ShowForm()
 
@@ -926,7 +926,7 @@ Public Class FrmBillingAccountMain
         Dim frm As New FrmManageStatusMain(AddressOf m_frmAccountStatus.CloseCallBack)
         ' Guid.Empty asks for a new status record. The account GUID is read from the details
         ' "GUID" field and passed as the parent under the AccountGUID field name.
-        If Not frm.ShowForm(Guid.Empty, GuidHelper.ObjectToGuid(m_frmDetails("GUID", True, False)), AccountStatusManagement.Fields.AccountGUID.ToString, False) Then
+        If Not frm.ShowForm(Guid.Empty, GuidHelper.ObjectToGuid(m_frmDetails("GUID", True, False)), Unique.CAIRS.Common.Schema.AccountStatusManagement.Fields.AccountGUID.ToString, False) Then
             frm.Dispose()
             frm = Nothing
             Exit Sub
@@ -1149,18 +1149,18 @@ Public Class FrmBillingAccountMain
 
     Shared Sub RelatedActions_AddOtherActions(ByVal actionGroup As ActionSecurityGroup)
 
-        actionGroup.AddActionClass(New Address, "Address")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.Address, "Address")
 
 #Region "Billing Related Form Actions"
-        actionGroup.AddActionClass(New BillingAccountFunding, "Payment")
-        actionGroup.AddActionClass(New BillingAccountAdjustment, "Billing Account Adjustment")
-        actionGroup.AddActionClass(New PortalRunningBalance, "Portal Running Balance")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BillingAccountFunding, "Payment")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BillingAccountAdjustment, "Billing Account Adjustment")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.PortalRunningBalance, "Portal Running Balance")
 
         FrmGenericEditMain.RelatedBillableItemActionsAdd(actionGroup)
 
 #End Region
 
-        actionGroup.AddActionClass(New BillingAccountOrgAssoc, "Organization")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BillingAccountOrgAssoc, "Organization")
         actionGroup.AddActionClass(New Subscribers, "Subscribers")
         actionGroup.AddActionItemKey(New BillingReportConfiguration, "Reports", DTO.Table.ActionSecurity.ActionTypes.Report, DTO.Table.ActionSecurity.ActionInterfaceTypes.Custom)
 
@@ -1212,7 +1212,7 @@ Public Class FrmBillingAccountMain
         Dim fldAccountGUID As String = schBillingAccountList.Fn(BillingAccountList.Fields.BillingAccountGUID)
         Dim fldInitialCreateDate As String = schBillingAccountList.Fn(BillingAccountList.Fields.InitialStartDate)
 
-        Dim searchGroup As New Group(SearchOperator.OR_)
+        Dim searchGroup As New Group(SearchOperator.OR)
         searchGroup.AddItemToSearch(New Item(fldAccountGUID, "=", GuidFieldValue, DbType.Guid, "", SimpleSqlFunctionType.None))
 
         ms.HashTable.Add("SearchController_SearchGroup", searchGroup)
@@ -1275,7 +1275,7 @@ Public Class FrmBillingAccountMain
                 ' single line of text. The account type comes from the first row of the AMC grid.
                 If cleanDateString <> String.Empty Then cleanDateString = " Created Date: " & cleanDateString
                 StatusUpdateText("Account Type: " & _
-                    Me.AMC.TheGrid.Rows(0).Cells(Schema.BillingAccount.Fields.AccountType.ToString).Text & cleanDateString)
+                    Me.AMC.TheGrid.Rows(0).Cells(Schema.BillingAccount.Fields.Account_Type.ToString).Text & cleanDateString)
             End If
         End If
 

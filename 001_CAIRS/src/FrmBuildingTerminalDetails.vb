@@ -86,7 +86,7 @@ Public Class FrmBuildingTerminalDetails
     Private Sub m_treeConnectivity_AfterRowAdded(ByVal sender As Object, ByVal e As CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeConnectivity.AfterRowAdded
         ' New connectivity rows belong to this building. They start with Side 2, passed as a Byte
         ' to match the field type, and a Quantity of "1".
-        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Building_GUID.ToString, GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.BuildingGUID.ToString, GuidFieldValue)
         e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Side.ToString, CByte(2))
         e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Quantity.ToString, "1")
     End Sub
@@ -108,7 +108,7 @@ Public Class FrmBuildingTerminalDetails
 
     Private Sub m_treeERL_AfterRowAdded(ByVal sender As Object, ByVal e As CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeERL.AfterRowAdded
         ' New ERL rows are tied to the building being edited.
-        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BuildingEmergencyResponseLocation.Fields.Building_GUID.ToString, GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BuildingEmergencyResponseLocation.Fields.BuildingGUID.ToString, GuidFieldValue)
     End Sub
 
     Private WithEvents m_treeFrame As UniqueGridTreeController
@@ -168,7 +168,7 @@ Public Class FrmBuildingTerminalDetails
         ' flagged through LoadDataException and reported to the user.
         Select Case e.uniqueBand.PrimaryDataTable.TableName
             Case "TerminalFrameList"
-                Dim strFieldName As String = Common.Schema.View.TerminalFrameList.Fields.Building_GUID.ToString
+                Dim strFieldName As String = Common.Schema.View.TerminalFrameList.Fields.BuildingGUID.ToString
                 e.rowManagerForNewRow.UpdateFieldIfFound(strFieldName, GuidFieldValue)
             Case "TerminalFrameUsage"
                 Dim strTerminalGuid As String = Common.Schema.View.TerminalFrameUsage.Fields.Terminal_GUID.ToString
@@ -190,8 +190,8 @@ Public Class FrmBuildingTerminalDetails
         ' header or other areas are ignored.
         If e.RelatedBand.PrimaryDataTable.TableName <> schTerminalAppearance.ViewName Then Exit Sub
         If e.UltraGridArgs.RowArea <> UltraWinGrid.RowArea.Rows Then Exit Sub
-        Dim guidConnectionPath As Guid = e.UltraGridArgs.Row.Cells(schTerminalAppearance.Fn(Common.Schema.View.TerminalAppearanceList.Fields.ConnectionPath_GUID)).Value
-        Dim guidConnection As Guid = e.UltraGridArgs.Row.Cells(schTerminalAppearance.Fn(Common.Schema.View.TerminalAppearanceList.Fields.Connection_GUID)).Value
+        Dim guidConnectionPath As Guid = e.UltraGridArgs.Row.Cells(schTerminalAppearance.Fn(Common.Schema.View.TerminalAppearanceList.Fields.ConnectionPathGUID)).Value
+        Dim guidConnection As Guid = e.UltraGridArgs.Row.Cells(schTerminalAppearance.Fn(Common.Schema.View.TerminalAppearanceList.Fields.ConnectionGUID)).Value
         Dim frmConnectionPathDetails As New Frm_ConnectionPathDetailsMain(AddressOf e.RelatedBand.BandManager.CloseCallback, False)
         frmConnectionPathDetails.ShowForm(guidConnectionPath, guidConnection, String.Empty, False)
     End Sub
@@ -376,7 +376,7 @@ Public Class FrmBuildingTerminalDetails
             If m_relatedForm.ValueExistsInModelState("SiteTree_RelatedSiteGuidField") Then
                 Return m_relatedForm.ValueInModelState("SiteTree_RelatedSiteGuidField").ToString
             End If
-            Return Common.Schema.Building.Fields.Site_GUID.ToString
+            Return Common.Schema.Building.Fields.SiteGUID.ToString
         End Function
         Private Function GetSiteGuidFromRelatedForm() As Guid
             Return Utilities.GuidHelper.ObjectToGuid(m_relatedAMC.CurrentFieldValue(FnSiteGuidInBuilding, True, False, False))
@@ -418,10 +418,10 @@ Public Class FrmBuildingTerminalDetails
                 ' is always taken from the parent's "GUID".
                 If urv.ParentRowManager.ColumnExists(strParentFieldName) Then
                     objParentValue = urv.ParentRowManager(strParentFieldName)
-                    urv.UpdateFieldIfFound(schTerminalConnection.Fn(Common.Schema.View.TerminalConnectionList.Fields.Building_GUID), objParentValue)
+                    urv.UpdateFieldIfFound(schTerminalConnection.Fn(Common.Schema.View.TerminalConnectionList.Fields.BuildingGUID), objParentValue)
                 End If
                 objParentValue = urv.ParentRowManager("GUID")
-                urv.UpdateFieldIfFound(schTerminalConnection.Fn(Common.Schema.View.TerminalConnectionList.Fields.Terminal_GUID), objParentValue)
+                urv.UpdateFieldIfFound(schTerminalConnection.Fn(Common.Schema.View.TerminalConnectionList.Fields.TerminalGUID), objParentValue)
 
                 Return urv
             End Function
@@ -461,7 +461,7 @@ Public Class FrmBuildingTerminalDetails
             Dim mySchema As New Common.Schema.View.TerminalConnectionList
             ' Path ranges are filtered by the parent connection's terminal and connection GUIDs.
             ' The path band below also filters by the range's Start_Path and End_Path.
-            Me.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(mySchema.Fn(Common.Schema.View.TerminalConnectionList.Fields.Terminal_GUID), "GUID"))
+            Me.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(mySchema.Fn(Common.Schema.View.TerminalConnectionList.Fields.TerminalGUID), "GUID"))
             Me.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(mySchema.Fn(Common.Schema.View.TerminalConnectionList.Fields.GUID), "ConnectionGUID"))
         End Sub
     End Class
@@ -472,7 +472,7 @@ Public Class FrmBuildingTerminalDetails
         Public Sub New()
             MyBase.New(New ControlUtilities.Generic.UniqueActionSet("TerminalConnectionPath.LIST.ByTerminal", Nothing, Nothing, Nothing, Nothing, Nothing), New ControlUtilities.GridTreeController.UniqueRowManagerFactory)
             Dim mySchema As New Common.Schema.View.TerminalConnectionList
-            Me.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(mySchema.Fn(Common.Schema.View.TerminalConnectionList.Fields.Terminal_GUID), "GUID"))
+            Me.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(mySchema.Fn(Common.Schema.View.TerminalConnectionList.Fields.TerminalGUID), "GUID"))
             Me.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(mySchema.Fn(Common.Schema.View.TerminalConnectionList.Fields.GUID), "ConnectionGUID"))
             Me.ParentRowSearchColumns.Add(New UniqueModelStateItem("Start_Path"))
             Me.ParentRowSearchColumns.Add(New UniqueModelStateItem("End_Path"))
@@ -481,8 +481,8 @@ Public Class FrmBuildingTerminalDetails
         Friend Overrides Sub DoubleClickRow(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.DoubleClickRowEventArgs)
             ' Ignores double-clicks on headers and other non-row areas.
             If e.UltraGridArgs.RowArea <> UltraWinGrid.RowArea.Rows Then Exit Sub
-            Dim guidConnectionPath As Guid = e.UltraGridArgs.Row.Cells(Me.RelatedSchema.Fn(Common.Schema.View.TerminalAppearanceList.Fields.ConnectionPath_GUID)).Value
-            Dim guidConnection As Guid = e.UltraGridArgs.Row.Cells(Me.RelatedSchema.Fn(Common.Schema.View.TerminalAppearanceList.Fields.Connection_GUID)).Value
+            Dim guidConnectionPath As Guid = e.UltraGridArgs.Row.Cells(Me.RelatedSchema.Fn(Common.Schema.View.TerminalAppearanceList.Fields.ConnectionPathGUID)).Value
+            Dim guidConnection As Guid = e.UltraGridArgs.Row.Cells(Me.RelatedSchema.Fn(Common.Schema.View.TerminalAppearanceList.Fields.ConnectionGUID)).Value
             Dim frmConnectionPathDetails As New Frm_ConnectionPathDetailsMain(AddressOf Me.CloseCallback, False)
             frmConnectionPathDetails.ShowForm(guidConnectionPath, guidConnection, String.Empty, False)
         End Sub
@@ -713,7 +713,7 @@ Public Class FrmBuildingTerminalDetails
         ' The handler can fire while the form is being torn down, after the terminal grid is gone.
         If GridControl1.IsDisposed Then Exit Sub
         'Only allow changing the building site if there are no terminals in that building
-        If e.Cell.Column.Key = Common.Schema.Building.Fields.Site_GUID.ToString Then
+        If e.Cell.Column.Key = Common.Schema.Building.Fields.SiteGUID.ToString Then
             'If there are currently terminals in the grid, then don't allow
             If GridControl1.UltraGrid.Rows.Count > 0 Then
                 ' Keeps the building's site fixed while terminals exist. Connection lookups were

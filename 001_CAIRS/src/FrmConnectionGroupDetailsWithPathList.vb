@@ -359,7 +359,7 @@ Public Class FrmConnectionGroupDetailsWithPathList
     Private Function GetPathRange() As IntRange
         Dim retVal As New IntRange
 
-        Dim strPathNumber As String = Unique.CAIRS.Common.Schema.View.ConnectionPathWithAssignment.Fields.PathNumber.ToString
+        Dim strPathNumber As String = Unique.CAIRS.Common.Schema.View.ConnectionPathWithAssignment.Fields.Path_Number.ToString
         Dim enumPaths As Infragistics.Win.UltraWinGrid.RowEnumerator = m_TabPathListManager.GridControl1.UltraGrid.Rows.GetEnumerator
         While enumPaths.MoveNext
             Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow = enumPaths.Current

@@ -540,7 +540,7 @@ Public Class FrmConnectionGroupMain
         RelatedActions = New ActionSecurityGroup(New ConnectionGroup)
 
         RelatedActions.AddActionClass(New ConnectionPath, "Connection Path")
-        RelatedActions.AddActionClass(New Connectivity, "Connectivity")
+        RelatedActions.AddActionClass(New Unique.CAIRS.Common.Actions.Connectivity, "Connectivity")
         RelatedActions.AddActionClass(New TerminalConnection, "Terminal Report")
         RelatedActions.AddActionItemKey(New TerminalConnectionPath, "Terminal Appearances", ActionTypes.Detail_Add, ActionInterfaceTypes.ActionsAllDominoUIAPI)
 

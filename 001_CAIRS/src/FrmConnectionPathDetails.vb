@@ -38,33 +38,33 @@ Public Class FrmConnectionPathDetails
     ' the DirectCast throws.
     m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Circuit, System.Guid.Empty, assignmentGuid)
     Dim assignmentData As New AssignmentListData
-    If dsHash.Tables.Contains(assignmentData.TableName) Then
-      Dim assignmentTable As System.Data.DataTable = dsHash.Tables(assignmentData.TableName)
+    If dsHash.Tables.Contains(assignmentData.TableOrViewName) Then
+      Dim assignmentTable As System.Data.DataTable = dsHash.Tables(assignmentData.TableOrViewName)
       ' The grid is cleared before it is rebound to the assignment table, found by its index in
       ' the DataSet.
       grdAssignmentList.ClearGridContents(String.Empty, True)
-      grdAssignmentList.InitControl(dsHash, False, dsHash.Tables.IndexOf(assignmentData.TableName), True)
+      grdAssignmentList.InitControl(dsHash, False, dsHash.Tables.IndexOf(assignmentData.TableOrViewName), True)
       ' Only the first assignment row sets the ribbon, in the order telephone, circuit, core
       ' device, AS5300. The first non-null column wins. The selection and double-click handlers
       ' keep the same order.
       If assignmentTable.Rows.Count > 0 Then
-        Dim telGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.TelephoneNumberDeviceGuid, False)
+        Dim telGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.SetGUID, False)
         Dim circuitGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.CircuitGuid, False)
-        Dim buildingCoreDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.BuildingCoreDeviceGuid, False)
+        Dim buildingCoreDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.CiscoGUID, False)
         Dim as5300GuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.As5300Guid, False)
         Dim dr As System.Data.DataRow = assignmentTable.Rows(0)
         If (Not dr.IsNull(telGuidColumn)) Then
           Dim telDeviceGuid As System.Guid = DirectCast(dr(telGuidColumn), System.Guid)
-          m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Telephone, telDeviceGuid, System.Guid.Empty)
+          m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Set_Device, telDeviceGuid, System.Guid.Empty)
         ElseIf (Not dr.IsNull(circuitGuidColumn)) Then
           Dim circuitGuid As System.Guid = DirectCast(dr(circuitGuidColumn), System.Guid)
           m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Circuit, circuitGuid, System.Guid.Empty)
         ElseIf (Not dr.IsNull(buildingCoreDeviceGuidColumn)) Then
           Dim coreDeviceGuid As System.Guid = DirectCast(dr(buildingCoreDeviceGuidColumn), Global.System.Guid)
-          m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.CoreDevice, coreDeviceGuid, System.Guid.Empty)
+          m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Cisco_Device, coreDeviceGuid, System.Guid.Empty)
         ElseIf (Not dr.IsNull(as5300GuidColumn)) Then
           Dim as5300Guid As System.Guid = DirectCast(dr(as5300GuidColumn), Global.System.Guid)
-          m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.AS5300, as5300Guid, System.Guid.Empty)
+          m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.AS5300_Device, as5300Guid, System.Guid.Empty)
         End If
       End If
     Else
@@ -104,9 +104,9 @@ Public Class FrmConnectionPathDetails
     ' a Circuit assignment with empty GUIDs, not the previous selection.
     m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Circuit, System.Guid.Empty, System.Guid.Empty)
     Dim assignmentData As New AssignmentListData
-    Dim telDeviceColumn As String = assignmentData.Fn(AssignmentListData.Fields.TelephoneNumberDeviceGuid, False)
+    Dim telDeviceColumn As String = assignmentData.Fn(AssignmentListData.Fields.SetGUID, False)
     Dim circuitColumn As String = assignmentData.Fn(AssignmentListData.Fields.CircuitGuid, False)
-    Dim buildingCoreDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.BuildingCoreDeviceGuid, False)
+    Dim buildingCoreDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.CiscoGUID, False)
     Dim as5300GuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.As5300Guid, False)
 
     ' Each column is checked for existence because the grid may not show every AssignmentListData
@@ -114,7 +114,7 @@ Public Class FrmConnectionPathDetails
     If row.Cells.Exists(telDeviceColumn) Then
       Dim deviceGuid As Global.System.Guid = Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(telDeviceColumn).Value)
       If deviceGuid <> System.Guid.Empty Then
-        m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Telephone, deviceGuid, System.Guid.Empty)
+        m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Set_Device, deviceGuid, System.Guid.Empty)
         Exit Sub
       End If
     End If
@@ -130,7 +130,7 @@ Public Class FrmConnectionPathDetails
     If row.Cells.Exists(buildingCoreDeviceGuidColumn) Then
       Dim coreDeviceGuid As Global.System.Guid = Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(buildingCoreDeviceGuidColumn).Value)
       If coreDeviceGuid <> System.Guid.Empty Then
-        m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.CoreDevice, coreDeviceGuid, System.Guid.Empty)
+        m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Cisco_Device, coreDeviceGuid, System.Guid.Empty)
         Exit Sub
       End If
     End If
@@ -138,7 +138,7 @@ Public Class FrmConnectionPathDetails
     If row.Cells.Exists(as5300GuidColumn) Then
       Dim as5300Guid As Global.System.Guid = Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(as5300GuidColumn).Value)
       If as5300Guid <> System.Guid.Empty Then
-        m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.AS5300, as5300Guid, System.Guid.Empty)
+        m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.AS5300_Device, as5300Guid, System.Guid.Empty)
       End If
     End If
 
@@ -146,9 +146,9 @@ Public Class FrmConnectionPathDetails
 
   Private Sub grdAssignmentList_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles grdAssignmentList.DoubleClickRow
     Dim assignmentData As New AssignmentListData
-    Dim telDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.TelephoneNumberDeviceGuid, False)
+    Dim telDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.SetGUID, False)
     Dim circuitGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.CircuitGuid, False)
-    Dim buildingCoreDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.BuildingCoreDeviceGuid, False)
+    Dim buildingCoreDeviceGuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.CiscoGUID, False)
     Dim as5300GuidColumn As String = assignmentData.Fn(AssignmentListData.Fields.As5300Guid, False)
     If e.Row.Cells.Exists(telDeviceGuidColumn) Then
       Dim deviceGuid As System.Guid = Unique.Utilities.GuidHelper.ObjectToGuid(e.Row.Cells(telDeviceGuidColumn).Value)

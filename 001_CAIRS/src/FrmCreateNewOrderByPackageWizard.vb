@@ -322,7 +322,7 @@ Public Class FrmCreateNewOrderByPackageWizard
 
             'Determine if at least one of the packages has been specified to be selected, and prompt if one has not been selected.
 
-            Dim strColName As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Packages_Requested.ToString
+            Dim strColName As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Quantity_To_Create.ToString
             Dim iOrdinal As Integer = m_dtSelectedPackages.Columns(strColName).Ordinal
             Dim lstRowsToRemove As List(Of DataRow) = New List(Of DataRow)
 
@@ -425,9 +425,9 @@ Public Class FrmCreateNewOrderByPackageWizard
         End If
 
         'KEY = PackageSelectionGUID, VALUE = PackageFieldHelper
-        Dim strPackageCountFieldName As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Packages_Requested.ToString
+        Dim strPackageCountFieldName As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Quantity_To_Create.ToString
         Dim iPackageCountFieldOrdinal As Integer = m_dtSelectedPackages.Columns(strPackageCountFieldName).Ordinal
-        Dim strColNamePkgSelectID As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.ConfigurationPackage_Guid.ToString
+        Dim strColNamePkgSelectID As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.GUID.ToString
         Dim iOrdinalPkgSelectID As Integer = m_dtSelectedPackages.Columns(strColNamePkgSelectID).Ordinal
         For Each drPackageSelection As DataRow In m_dtSelectedPackages.Rows
             ' New Service builds one package per requested unit; other actions build one package
@@ -542,8 +542,8 @@ Public Class FrmCreateNewOrderByPackageWizard
     End Sub
 
     Private Function ManageWizardMoveNext_PackageSelection(ByVal NextWizPanel As MivaVik.WizardPage) As Boolean
-        Dim siteGUID As Guid = CType(amcWorkOrder1.CurrentFieldValue(Unique.CAIRS.Common.Schema.WorkProject.Fields.Site_Guid.ToString, True, False, False), Guid)
-        Dim orgGUID As Guid = GuidHelper.ObjectToGuid(amcWorkOrder1.CurrentFieldValue(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid.ToString, True, False, False))
+        Dim siteGUID As Guid = CType(amcWorkOrder1.CurrentFieldValue(Unique.CAIRS.Common.Schema.WorkProject.Fields.SiteGUID.ToString, True, False, False), Guid)
+        Dim orgGUID As Guid = GuidHelper.ObjectToGuid(amcWorkOrder1.CurrentFieldValue(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID.ToString, True, False, False))
         ' The selection grid is reloaded only when site, organization, type or action changed
         ' since the last load. Otherwise quantities already typed are kept.
         If m_treePackageSelection Is Nothing = False AndAlso m_loadedSiteGuid = siteGUID AndAlso m_loadedOrgGuid = orgGUID AndAlso m_newPackageAction = m_packageAction AndAlso m_newPackageType = m_packageType Then	'Already loaded
@@ -569,16 +569,16 @@ Public Class FrmCreateNewOrderByPackageWizard
         pkgTable.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem("GUID"))
 
         'Get all packages with order by package workflow/partner action type
-        Dim GroupPackageType As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.AND_)
-        Dim GroupPackageSiteOrOrg As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OR_)
+        Dim GroupPackageType As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
+        Dim GroupPackageSiteOrOrg As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
         'View fields collection for this grid
-        Dim strViewFieldsCollection As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Site_Guid.ToString
+        Dim strViewFieldsCollection As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.SiteGUID.ToString
         Dim strAllOrgFieldsCollection1 As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.All_Organization_Flag.ToString
-        Dim strViewFieldsCollection1 As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Requesting_Organization_GUID.ToString
+        Dim strViewFieldsCollection1 As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.OrganizationGUID.ToString
         Dim strAllSiteFieldsCollection As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.All_Site_Flag.ToString
         Dim PackageGUIDPackageType As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Package_Type.ToString
-        Dim PackageTypeParticularAction As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Packages_Action_Type.ToString
-        Dim strViewFieldPackagesRequested As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Packages_Requested.ToString
+        Dim PackageTypeParticularAction As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Package_Action.ToString
+        Dim strViewFieldPackagesRequested As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Quantity_To_Create.ToString
 
         ' The filter built here is: action and type equal, AND (site equal OR site IS NULL OR
         ' All_Organization_Flag false), AND, when an organization is known, (organization equal OR
@@ -592,7 +592,7 @@ Public Class FrmCreateNewOrderByPackageWizard
         ' With no requesting organization the organization group is left out, so packages are not
         ' limited by organization.
         If m_loadedOrgGuid <> Guid.Empty Then
-            Dim GroupPackageOrgGUID As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OR_)
+            Dim GroupPackageOrgGUID As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
             GroupPackageOrgGUID.AddItemToSearch(New Unique.Utilities.Search.Item(strViewFieldsCollection1, "=", m_loadedOrgGuid, System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             GroupPackageOrgGUID.AddItemToSearch(New Unique.Utilities.Search.Item(strViewFieldsCollection1, " IS ", DBNull.Value, System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             GroupPackageOrgGUID.AddItemToSearch(New Unique.Utilities.Search.Item(strAllSiteFieldsCollection, "=", False, System.Data.DbType.Boolean, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
@@ -857,11 +857,11 @@ Public Class FrmCreateNewOrderByPackageWizard
         Dim schemaAuthCode As Unique.CAIRS.Common.Schema.AuthorizationCode = New Unique.CAIRS.Common.Schema.AuthorizationCode
         ' Authorization codes are filtered by organization and subscriber only, each only when
         ' set.
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)) = False Then
-            modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.Organization_GUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)) = False Then
+            modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.OrganizationGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)
         End If
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)) = False Then
-            modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.Subscriber_Profile_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)) = False Then
+            modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.Subscriber_Profile_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
         End If
         PackageActionOrTypeUpdated__LoadData(modelDataRequest)
     End Sub
@@ -871,12 +871,12 @@ Public Class FrmCreateNewOrderByPackageWizard
         Dim modelDataRequest As Unique.Utilities.ModelState = New Unique.Utilities.ModelState(actionCellPhone.ListKey)
         Dim displayData As Unique.DTO.View.CellPhoneList.SchemaName = actionCellPhone.DisplayList
         ' Site is always passed; organization and subscriber only when set.
-        modelDataRequest.HashTable.Item(displayData.FnSiteGUID(False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Site_Guid)
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)) = False Then
-            modelDataRequest.HashTable.Item(displayData.FnOrganizationGUID(False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)
+        modelDataRequest.HashTable.Item(displayData.FnSiteGUID(False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SiteGUID)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)) = False Then
+            modelDataRequest.HashTable.Item(displayData.FnOrganizationGUID(False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)
         End If
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)) = False Then
-            modelDataRequest.HashTable.Item(displayData.FnSubscriberGUID(False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)) = False Then
+            modelDataRequest.HashTable.Item(displayData.FnSubscriberGUID(False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
         End If
         PackageActionOrTypeUpdated__LoadData(modelDataRequest)
     End Sub
@@ -886,12 +886,12 @@ Public Class FrmCreateNewOrderByPackageWizard
         Dim actionGeneralTask As Unique.CAIRS.Common.Actions.GeneralTask = New Unique.CAIRS.Common.Actions.GeneralTask
         Dim modelDataRequest As Unique.Utilities.ModelState = New Unique.Utilities.ModelState(actionGeneralTask.ListKey)
         Dim DisplayData As Unique.CAIRS.Common.Schema.GeneralTaskMain = New Unique.CAIRS.Common.Display.Keys.GeneralTask.DisplayList().SchemaRef
-        modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Site_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Site_Guid)
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)) = False Then
-            modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Organization_GUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)
+        modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.SiteGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SiteGUID)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)) = False Then
+            modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.OrganizationGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)
         End If
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)) = False Then
-            modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Subscriber_Profile_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)) = False Then
+            modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Subscriber_Profile_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
         End If
         PackageActionOrTypeUpdated__LoadData(modelDataRequest)
     End Sub
@@ -899,12 +899,12 @@ Public Class FrmCreateNewOrderByPackageWizard
     Private Sub PackageActionOrTypeUpdated_Circuit()
         Dim modelDataRequestCirc As Unique.Utilities.ModelState = New Unique.Utilities.ModelState("Circuit.LIST")
         Dim schemaCirc As Unique.CAIRS.Common.Schema.View.CircuitList = New Unique.CAIRS.Common.Schema.View.CircuitList
-        modelDataRequestCirc.HashTable.Item(schemaCirc.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Site_Guid)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Site_Guid)
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)) = False Then
-            modelDataRequestCirc.HashTable.Item(schemaCirc.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Organization_GUID)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Requesting_Organization_Guid)
+        modelDataRequestCirc.HashTable.Item(schemaCirc.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Site_Guid)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SiteGUID)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)) = False Then
+            modelDataRequestCirc.HashTable.Item(schemaCirc.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Organization_GUID)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)
         End If
-        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)) = False Then
-            modelDataRequestCirc.HashTable.Item(schemaCirc.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Subscriber_Profile_Guid)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.Subscriber_Guid)
+        If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)) = False Then
+            modelDataRequestCirc.HashTable.Item(schemaCirc.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Subscriber_Profile_Guid)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
         End If
         PackageActionOrTypeUpdated__LoadData(modelDataRequestCirc)
     End Sub
@@ -945,7 +945,7 @@ Public Class FrmCreateNewOrderByPackageWizard
 
         ReadOnly Property PackageGUID() As Guid
             Get
-                Dim obj As Object = drPackageSelection.Item(Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.ConfigurationPackage_Guid.ToString)
+                Dim obj As Object = drPackageSelection.Item(Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.GUID.ToString)
                 Return CType(obj, Guid)
             End Get
         End Property
@@ -959,7 +959,7 @@ Public Class FrmCreateNewOrderByPackageWizard
             End Get
         End Property
         Public Overrides Function ToString() As String
-            Dim strFieldName As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Configuration_Package.ToString
+            Dim strFieldName As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Package_Name.ToString
             Return drPackageSelection.Item(strFieldName).ToString
         End Function
     End Class

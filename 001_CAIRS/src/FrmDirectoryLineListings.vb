@@ -30,7 +30,7 @@ Partial Public Class FrmDirectoryLineListings
         ' set and starts with the FrozenCopy publish option.
         If e.uniqueBand Is m_treeController.PrimaryBand Then
             e.rowManagerForNewRow.UpdateFieldIfFound(Schema.DirectoryLineListings.Fields.Set_Main_Guid.ToString, m_treeController.PrimarySearchGuid)
-            e.rowManagerForNewRow.UpdateFieldIfFound(Schema.DirectoryLineListings.Fields.PublishOption.ToString, Schema.DirectoryLine.Publish_Options.FrozenCopy)
+            e.rowManagerForNewRow.UpdateFieldIfFound(Schema.DirectoryLineListings.Fields.Published.ToString, Schema.DirectoryLine.Publish_Options.FrozenCopy)
 
         End If
     End Sub

@@ -127,7 +127,7 @@ Public Class FrmDirectoryOfficialMenu
         ''' row is kept.
         ''' </summary>
         Public Function LoadDataNeededForShow(ByVal setMainGuid As Guid, ByVal parentForm As Form) As Boolean
-            Dim stateObj As New ModelState(SetManagement.LIST)
+            Dim stateObj As New ModelState(Unique.CAIRS.Common.Actions.SetManagement.List)
 
             Dim group As New Search.Group
             group.AddItemToSearch( _
@@ -186,10 +186,10 @@ Public Class FrmDirectoryOfficialMenu
             Select Case setType
                 ' Hunt group primaries and members both open with the multi-line hunt group
                 ' management action.
-                Case SetManagementDerived.ConfigurationType.MultiLineHuntGroup, SetManagementDerived.ConfigurationType.MultiLineHuntMember
-                    frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New MultilineHuntGroupManagment), SwitchGuid, switchType, setType, False)
+                Case SetManagementDerived.ConfigurationType.MultilineHuntPrimary, SetManagementDerived.ConfigurationType.MultiLineHuntMember
+                    frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Unique.CAIRS.Common.Actions.MultilineHuntGroupManagment), SwitchGuid, switchType, setType, False)
                 Case SetManagementDerived.ConfigurationType.SpeedDialGroup
-                    frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New SpeedDialGroupManagement), SwitchGuid, switchType, setType, False)
+                    frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Unique.CAIRS.Common.Actions.SpeedDialGroupManagement), SwitchGuid, switchType, setType, False)
                 Case Else
                     frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), SwitchGuid, switchType, setType, False)
             End Select
@@ -207,7 +207,7 @@ Public Class FrmDirectoryOfficialMenu
         ''' </summary>
         Public Function ShowAddNewForm(ByVal p_CallBack As FrmGenericEditMain.Callback) As Boolean
 
-            Dim frm As New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), SetManagementDerived.ConfigurationType.None)
+            Dim frm As New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), SetManagementDerived.ConfigurationType.ConfiguredSet)
 
             ' this is coming from the work order layout for allocating a new set during work order execution
             frm.WorkOrderInfo = m_WorkOrderInfoObject
@@ -223,8 +223,8 @@ Public Class FrmDirectoryOfficialMenu
         Public Function SwitchType() As SwitchType
 
             Dim switchGuidValue As Guid
-            If Not GetDataForField(SetManagementList.GetFieldName(SetManagementList.Fields.Switch_Guid)) Is DBNull.Value Then
-                switchGuidValue = CType(GetDataForField(SetManagementList.GetFieldName(SetManagementList.Fields.Switch_Guid)), Guid)
+            If Not GetDataForField(SetManagementList.Fields.SwitchGUID.ToString) Is DBNull.Value Then
+                switchGuidValue = CType(GetDataForField(SetManagementList.Fields.SwitchGUID.ToString), Guid)
             End If
             If switchGuidValue = Guid.Empty Then
                 Return 0
@@ -356,37 +356,37 @@ Public Class FrmDirectoryOfficialMenu
         Dim sg As New ActionSecurityGroup(New Actions.SetManagement)
 
         'These 2 actions (according to bug 30010, 8/28/2012) should have only standard access (to reduce complication and user confusion)
-        sg.AddActionItemKey(New DirectoryOfficial, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionItemKey(New DirectoryUnofficial, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionClass(New SetButtonFeaturesDetailed, "Standard Actions")
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.DirectoryOfficial, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.DirectoryUnofficial, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.SetButtonFeaturesDetailed, "Standard Actions")
         ' SetTemplate is registered with the StandardInsert type rather than Standard.
-        sg.AddActionItemKey(New SetTemplate, "Standard Actions", ActionTypes.StandardInsert, ActionInterfaceTypes.WinForms)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.SetTemplate, "Standard Actions", ActionTypes.InsertKey, ActionInterfaceTypes.Basic_Actions)
 
         sg.AddActionClass(New DirectoryNumberLookup, "Standard Actions")
-        sg.AddActionItemKey(New NumberPlan, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionClass(New NumberPlanListing, "Standard Actions")
-        sg.AddActionClass(New PortAvailableBySwitchAndSite, "Standard Actions")
-        sg.AddActionItemKey(New PortGroup, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionClass(New PortDetail, "Standard Actions")
+        sg.AddActionItemKey(New NumberPlan, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.NumberPlanListing, "Standard Actions")
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.PortAvailableBySwitchAndSite, "Standard Actions")
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.PortGroup, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.PortDetail, "Standard Actions")
 
-        sg.AddActionItemKey(New SwitchFeaturesDetailed, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionItemKey(New SwitchFeaturesByPackageDetailed, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionItemKey(New FeaturePackages, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionItemKey(New SwitchFeatureCode, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionItemKey(New SwitchFeatureCodeCustomField, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionItemKey(New SwitchFeatureCodeCustomFldList, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeaturesDetailed, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeaturesByPackageDetailed, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.FeaturePackages, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCode, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCodeCustomField, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionItemKey(New SwitchFeatureCodeCustomFldList, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
 
         sg.AddActionClass(New SetDevice, "Standard Actions")
-        sg.AddActionItemKey(New FeatureKeyMap, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionClass(New Site, "Standard Actions")
-        sg.AddActionClass(New Building, "Standard Actions")
-        sg.AddActionClass(New Connectivity, "Standard Actions")
-        sg.AddActionClass(New SwitchRequest, "Standard Actions")
-        sg.AddActionItemKey(New Switch, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionClass(New SetMainScriptHistory, "Standard Actions")
-        sg.AddActionClass(New SetNotes, "Standard Actions")
-        sg.AddActionItemKey(New ConfiguredSetsLocation, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.WinForms)
-        sg.AddActionClass(New DirectorySimpleList, "Standard Actions")
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.FeatureKeyMap, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.Site, "Standard Actions")
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.Building, "Standard Actions")
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.Connectivity, "Standard Actions")
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.SwitchRequest, "Standard Actions")
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.Switch, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.SetMainScriptHistory, "Standard Actions")
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.SetNotes, "Standard Actions")
+        sg.AddActionItemKey(New Unique.CAIRS.Common.Actions.ConfiguredSetsLocation, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Basic_Actions)
+        sg.AddActionClass(New Unique.CAIRS.Common.Actions.DirectorySimpleList, "Standard Actions")
         Return sg
     End Function
 
@@ -397,14 +397,14 @@ Public Class FrmDirectoryOfficialMenu
     Private Function GetUseWopr() As Boolean
         Try
 
-            Dim model As New ModelState(SystemSettings.GetSetting)
-            model.HashTable.Add(DefaultHashKeys.SystemSettings_Setting_Name, CairsSystemSetting.Use_Wopr.ToString)
-            model.HashTable.Add(DefaultHashKeys.SystemSettings_Category, SystemSettings.Category.Switch.ToString)
+            Dim model As New ModelState(Unique.CAIRS.Common.Actions.SystemSettings.Select)
+            model.HashTable.Add(DefaultHashKeys.SystemSettings_Setting_Name, "Use_Wopr")
+            model.HashTable.Add(DefaultHashKeys.SystemSettings_Category, "Switch")
             WinController.TransferControl(model)
 
             Dim ds As DataSet = CType(model.HashTable(DefaultHashKeys.DataSet1), DataSet)
 
-            Return CBool(ds.Tables(0).Rows(0)(SystemSettings.Fields.Setting_Value.ToString))
+            Return CBool(ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Value.ToString))
 
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex)

@@ -86,7 +86,7 @@ Public Class FrmDirectoryPublishedOnly
         retval.AddActionItemKey(New Common.Actions.DirectoryOfficial, "Standard Actions")
         retval.AddActionItemKey(New Common.Actions.DirectoryUnofficial, "Standard Actions")
         retval.AddActionClass(New Common.Actions.SetButtonFeaturesDetailed, "Standard Actions")
-        retval.AddActionItemKey(New Common.Actions.SetTemplate, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ChildReadOnly, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Windows)
+        retval.AddActionItemKey(New Common.Actions.SetTemplate, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.SelectKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         retval.AddActionClass(New Common.Actions.DirectoryNumberLookup, "Standard Actions")
         retval.AddActionItemKey(New Common.Actions.NumberPlan, "Standard Actions")
         retval.AddActionClass(New Common.Actions.NumberPlanListing, "Standard Actions")
@@ -116,11 +116,11 @@ Public Class FrmDirectoryPublishedOnly
             ' Reads the Use_Wopr switch setting from the first returned row. Any failure,
             ' including an empty result, shows the error form and returns False.
             Dim retval As New ModelState("SystemSettings.SELECT")
-            retval.HashTable.Add(SystemSettings.Fields.Setting_Name.ToString, SystemSettings.Values.Use_Wopr)
-            retval.HashTable.Add(SystemSettings.Fields.Category.ToString, SystemSettings.Values_Category.Switch)
+            retval.HashTable.Add(SystemSettings.Fields.Setting_Name.ToString, "Use_Wopr")
+            retval.HashTable.Add(SystemSettings.Fields.Category.ToString, "Switch")
             WinController.TransferControl(retval)
             Dim ds As DataSet = retval.HashTable(ModelState.Key_DataSet)
-            Return CBool(ds.Tables(0).Rows(0)(SystemSettings.Fields.SettingValue.ToString))
+            Return CBool(ds.Tables(0).Rows(0)(SystemSettings.Fields.Setting_Value.ToString))
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
             Return False
@@ -193,12 +193,12 @@ Public Class FrmDirectoryPublishedOnly
             ' Only the action set differs between branches. The callback, switch, configuration
             ' type, work order info and record guid are passed the same way in each one.
             Select Case confType
-                Case SetManagementDerived.ConfigurationType.RoomSpeedDial, SetManagementDerived.ConfigurationType.StationSpeedDial
+                Case SetManagementDerived.ConfigurationType.SpeedDialGroup, SetManagementDerived.ConfigurationType.SpeedDialGroup
                     Dim actionSet As New Common.ActionSetBase(New Common.Actions.MultilineHuntGroupManagment)
                     Dim frm As New FrmSetManagementNew(p_callBack, actionSet, SwitchGuid, setSwitchType, confType, False)
                     frm.WorkOrderInfo = Me.m_WorkOrderInfoObject
                     Return frm.ShowForm(mainGuid)
-                Case SetManagementDerived.ConfigurationType.MultiLineHunt
+                Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
                     Dim actionSet As New Common.ActionSetBase(New Common.Actions.SpeedDialGroupManagement)
                     Dim frm As New FrmSetManagementNew(p_callBack, actionSet, SwitchGuid, setSwitchType, confType, False)
                     frm.WorkOrderInfo = Me.m_WorkOrderInfoObject
@@ -226,7 +226,7 @@ Public Class FrmDirectoryPublishedOnly
         Public Function ShowAddNewForm(p_CallBack As FrmGenericEditMain.Callback) As Boolean
             ' A new set starts with no configuration type. Guid.Empty tells ShowForm that no
             ' existing record is being opened.
-            Dim frm As New FrmSetManagementNew(p_CallBack, New Common.ActionSetBase(New Common.Actions.ConfiguredSetDevice), SetManagementDerived.ConfigurationType.None)
+            Dim frm As New FrmSetManagementNew(p_CallBack, New Common.ActionSetBase(New Common.Actions.ConfiguredSetDevice), SetManagementDerived.ConfigurationType.ConfiguredSet)
             frm.WorkOrderInfo = m_WorkOrderInfoObject
             ' The work order number and guid are passed only when adding. The edit path passes
             ' just the work order info.
@@ -241,7 +241,7 @@ Public Class FrmDirectoryPublishedOnly
             If Not Me.GetDataForField(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SwitchId.ToString) Is DBNull.Value Then
                 currentSwitchGuid = CType(Me.GetDataForField(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SwitchId.ToString), Guid)
             End If
-            If currentSwitchGuid = Guid.Empty Then Return Unique.DTO.Table.Switch.SwitchType.None
+            If currentSwitchGuid = Guid.Empty Then Return Unique.DTO.Table.Switch.SwitchType.Unknown
             Dim ms As New ModelState("Switch.LIST.GetMySwitchType")
             ms.HashTable.Add("GUID", currentSwitchGuid)
             WinController.TransferControl(ms)

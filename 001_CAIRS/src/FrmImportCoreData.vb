@@ -99,7 +99,7 @@ Inherits CAIRSMenuForm
         ds.Tables.Add(m_deviceDs.Tables("SetTypeImage").Clone)
 
         selectString = Regex.Replace(selectString, "GUID=", _
-                            String.Format("{0}=", SetTypeImage.Fields.SetTypeGuid.ToString))
+                            String.Format("{0}=", Unique.CAIRS.Common.Schema.SetTypeImage.Fields.SetTypeGuid.ToString))
 
         Dim setTypeImageRows As DataRow() _
             = m_deviceDs.Tables("SetTypeImage").Select(selectString)
@@ -133,8 +133,8 @@ Inherits CAIRSMenuForm
         For Each row As DataRow In _
             ds.Tables("SetTypeBySwitchType").Rows
             selectString = selectString + _
-                SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid.ToString + "='" + _
-                row.Item(SetTypeBySwitchType.Fields.Guid.ToString).ToString + "' OR "
+                Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGuid.ToString + "='" + _
+                row.Item(Unique.CAIRS.Common.Schema.SetTypeBySwitchType.Fields.Guid.ToString).ToString + "' OR "
 
         Next row
 
@@ -154,8 +154,8 @@ Inherits CAIRSMenuForm
         For Each row As DataRow In _
             ds.Tables("SetTypeVirtualButton").Rows
             selectString = selectString + _
-                SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGuid.ToString + "='" + _
-                row.Item(SetTypeVirtualButton.Fields.Guid.ToString).ToString + "' OR "
+                Unique.CAIRS.Common.Schema.SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGuid.ToString + "='" + _
+                row.Item(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.Guid.ToString).ToString + "' OR "
 
         Next row
 

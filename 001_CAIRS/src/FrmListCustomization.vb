@@ -218,7 +218,7 @@ Public Class FrmListCustomization
         captionColumn = targetDt.Columns.Add("Caption", GetType(String))
         captionColumn.SetOrdinal(0)
         Dim widthOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Width, False)).Ordinal
-        Dim displayKeyOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Display_Key, False)).Ordinal
+        Dim displayKeyOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.DisplayKey, False)).Ordinal
         Dim columnNameOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Name, False)).Ordinal
         Dim tableNameOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Table_Name, False)).Ordinal
         Dim readonlyOrdinal As Integer = -1    ' Default never alter visiblity of static column

@@ -43,7 +43,7 @@ Public Class FrmOrderMenuList_Generic
     Dim schema = New Unique.CAIRS.Common.Schema.WorkOrderMain
     ' The basic display builds its filter from WorkOrderMain field names and passes isForBasic
     ' True, so the status and user limits apply.
-    AddContextSpecificClientSearch(True, lstParam, schema.Fn(WorkOrderMain.Fields.CurrentStatus, False), schema.Fn(WorkOrderMain.Fields.IsTroubleTicket, False))
+    AddContextSpecificClientSearch(True, lstParam, schema.Fn(Common.Schema.WorkOrderMain.Fields.Current_Status, False), schema.Fn(Common.Schema.WorkOrderMain.Fields.IsTroubleTicket, False))
   End Sub
 
   Private Shared Function Settings(ByVal e As cairs.NewCAIRSMenuFormEventArgs) As MenuListHelper
@@ -82,9 +82,9 @@ Public Class FrmOrderMenuList_Generic
     ' a member is added to IsTroubleFormType but not to this Select.
     If IsTroubleFormType(formType) Then
       ' The ".TROUBLETICKET" suffix has to stay in step with the matching Case in DoAction.
-      s.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem(WorkOrderMain.INSERT & ".TROUBLETICKET", 2, "Create New Trouble")
+      s.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.Insert & ".TROUBLETICKET", 2, "Create New Trouble")
     Else
-      s.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem(WorkOrderMain.INSERT, 0, "Create New Work Order")
+      s.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.Insert, 0, "Create New Work Order")
     End If
 
     ' Only the all-items and history views get the custom field and notes views.
@@ -93,75 +93,75 @@ Public Class FrmOrderMenuList_Generic
       Case FormDisplayOptions.AllOrders
         s.BannerImage = My.Resources.Images.Orders_16
         s.Caption = "Orders"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST, -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".Summary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List, -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".Summary", -1, Nothing)
         IncludeDefView = True
       Case FormDisplayOptions.HeldOrders
         s.BannerImage = My.Resources.Images.orders_on_hold_16
         s.Caption = "Orders On Hold"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".HOLDLIST", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".HoldListSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".HOLDLIST", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".HoldListSummary", -1, Nothing)
       Case FormDisplayOptions.OrderHistory
         s.BannerImage = My.Resources.Images.orders_history_folder_16
         s.Caption = "Order History"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".HISTORYLIST", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".HistoryListSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".HISTORYLIST", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".HistoryListSummary", -1, Nothing)
         IncludeDefView = True
 
 
       Case FormDisplayOptions.MyOrders
         s.BannerImage = My.Resources.Images.my_orders_folder_16
         s.Caption = "Orders Assigned to Me"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYWORKORDERS", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYWORKORDERSSUMMARY", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYWORKORDERS", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYWORKORDERSSUMMARY", -1, Nothing)
 
       Case FormDisplayOptions.MyCreatedOrders
         s.BannerImage = My.Resources.Images.Orders_Created_By_Me_16
         s.Caption = "Orders Created by Me"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYCREATEDWORKORDERS", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYCREATEDWORKORDERSSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYCREATEDWORKORDERS", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYCREATEDWORKORDERSSummary", -1, Nothing)
 
       Case FormDisplayOptions.MyWorkCenterOrders
         s.BannerImage = My.Resources.Images.my_work_centers_order_folder_16
         s.Caption = "Orders in My Work Centers"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYWORKCENTERORDERS", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYWORKCENTERORDERSSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYWORKCENTERORDERS", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYWORKCENTERORDERSSummary", -1, Nothing)
 
       Case FormDisplayOptions.AllTroubles
         s.BannerImage = My.Resources.Images.Trouble_16
         s.Caption = "Troubles"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".TROUBLES", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".TroubleListSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".TROUBLES", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".TroubleListSummary", -1, Nothing)
         IncludeDefView = True
       Case FormDisplayOptions.HeldTroubles
         s.BannerImage = My.Resources.Images.Held_Troubles_16
         s.Caption = "Troubles On Hold"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".HOLDTROUBLES", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".HOLDTROUBLESSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".HOLDTROUBLES", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".HOLDTROUBLESSummary", -1, Nothing)
 
       Case FormDisplayOptions.TroubleHistory
         s.BannerImage = My.Resources.Images.Trouble_History_16
         s.Caption = "Trouble History"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".TROUBLESHISTORY", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".TroubleHistoryListSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".TROUBLESHISTORY", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".TroubleHistoryListSummary", -1, Nothing)
         IncludeDefView = True
 
       Case FormDisplayOptions.MyWorkCenterTroubles
         s.BannerImage = My.Resources.Images.My_WC_Troubles_16
         s.Caption = "Troubles in My Work Centers"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYWORKCENTERTROUBLES", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYWORKCENTERTROUBLESSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYWORKCENTERTROUBLES", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYWORKCENTERTROUBLESSummary", -1, Nothing)
 
       Case FormDisplayOptions.MyTroubles
         s.BannerImage = My.Resources.Images.Troubles_Assigned_to_Me_16
         s.Caption = "Trouble Tickets"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYTROUBLES", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYTROUBLESSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYTROUBLES", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYTROUBLESSummary", -1, Nothing)
       Case FormDisplayOptions.MyCreatedTroubles
         s.BannerImage = My.Resources.Images.Troubles_Created_by_Me_16
         s.Caption = "Troubles Created by Me"
-        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYCREATEDTROUBLES", -1, Nothing)
-        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Schema.WorkOrderMain.LIST & ".MYCREATEDTROUBLESSummary", -1, Nothing)
+        s.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYCREATEDTROUBLES", -1, Nothing)
+        s.ActionItems.SummaryList = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.List & ".MYCREATEDTROUBLESSummary", -1, Nothing)
       Case Else
         Throw New Exception("List type not yet implemented")
     End Select
@@ -192,7 +192,7 @@ Public Class FrmOrderMenuList_Generic
     s.ViewList.Add(myView.CurrentFlatAssignment.ToString)
     s.ViewList.Add(mc_DefaultCustomGroupByViewName)
 
-    s.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem(WorkOrderMain.SELECT, 1, Nothing)
+    s.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem(Common.Actions.WorkOrderMain.[Select], 1, Nothing)
     Return s
   End Function
 
@@ -266,21 +266,21 @@ Public Class FrmOrderMenuList_Generic
 
     Select Case Me.DisplayOptionForForm
       Case FormDisplayOptions.AllOrders, FormDisplayOptions.AllTroubles
-        subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32, "", SimpleSqlFunctionType.None))
+        subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
       Case FormDisplayOptions.OrderHistory, FormDisplayOptions.TroubleHistory
-        subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.Completed, DbType.Int32, "", SimpleSqlFunctionType.None))
-        subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.Canceled, DbType.Int32, "", SimpleSqlFunctionType.None))
+        subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Complete, DbType.Int32, "", SimpleSqlFunctionType.None))
+        subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Cancelled, DbType.Int32, "", SimpleSqlFunctionType.None))
       Case FormDisplayOptions.HeldOrders, FormDisplayOptions.HeldTroubles
         ' With isForBasic False the held and personal views add no status here, so the tree load
         ' filters them by the trouble flag alone. Only the basic display narrows them by status
         ' and user.
         If isForBasic Then
-          subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.StoppedNoState, DbType.Int32, "", SimpleSqlFunctionType.None))
+          subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.OnHold, DbType.Int32, "", SimpleSqlFunctionType.None))
         End If
       Case FormDisplayOptions.MyCreatedOrders, FormDisplayOptions.MyCreatedTroubles
         'Add status of active, and ownership
         If isForBasic Then
-          subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32, "", SimpleSqlFunctionType.None))
+          subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
           ' Adds CreatedByUserGuid equal to the signed-in user's GUID to the AND group, so only
           ' records this user created remain.
           Me.ViewSearchForBasicLimitByUser(customSearch, masterGroup, True)
@@ -288,7 +288,7 @@ Public Class FrmOrderMenuList_Generic
         End If
       Case FormDisplayOptions.MyOrders, FormDisplayOptions.MyTroubles
         If isForBasic Then
-          subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32, "", SimpleSqlFunctionType.None))
+          subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
           ' True also keeps only records sent to the current user. The work center branch below
           ' passes False and keeps only the work center limit.
           Me.ViewSearchForBasicLimit(customSearch, masterGroup, True)
@@ -296,7 +296,7 @@ Public Class FrmOrderMenuList_Generic
       Case FormDisplayOptions.MyWorkCenterOrders, FormDisplayOptions.MyWorkCenterTroubles
         'Add status of active, workcenter limit
         If isForBasic Then
-          subGroup.AddItemToSearch(New Item(fnStatus, "=", Common.Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32, "", SimpleSqlFunctionType.None))
+          subGroup.AddItemToSearch(New Item(fnStatus, "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
           Me.ViewSearchForBasicLimit(customSearch, masterGroup, False)
         End If
     End Select
@@ -314,7 +314,7 @@ Public Class FrmOrderMenuList_Generic
     Dim schema As New Unique.CAIRS.Common.Schema.WorkOrderMain
 
     Dim createdBy As String
-    createdBy = schema.Fn(WorkOrderMain.Fields.CreatedByUserGuid, False)
+    createdBy = schema.Fn(Common.Schema.WorkOrderMain.Fields.Created_By_User_GUID, False)
     masterGroup.AddItemToSearch(New Item(createdBy, "=", Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
   End Sub
 
@@ -331,7 +331,7 @@ Public Class FrmOrderMenuList_Generic
     customSearch.Add(UniqueModelStateItem.CreateForConstant("BasicDisplay_Key", Common.Display.Keys.DisplayBasicMenuView.GetDisplayKey(schema.TableOrViewName)))
 
 
-    masterGroup.AddItemToSearch(New Item(schema.FnCurrentStatus(False), "=", Common.Schema.WorkOrderMain.CurrentStatus.Active, DbType.Int32, "", SimpleSqlFunctionType.None))
+    masterGroup.AddItemToSearch(New Item(schema.FnCurrentStatus(False), "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
     masterGroup.AddGroupToSearch(Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.BuildWorkCenterSearch(schema.FnWorkCenterGUID(False)))
 
 
@@ -462,9 +462,9 @@ Public Class FrmOrderMenuList_Generic
   ''' </summary>
   Public Overrides Sub DoAction(ByVal actionKey As String)
     Select Case actionKey
-      Case Unique.CAIRS.Common.Schema.WorkOrderMain.INSERT
+      Case Common.Actions.WorkOrderMain.Insert
         Me.CreateNewRecord()
-      Case Unique.CAIRS.Common.Schema.WorkOrderMain.INSERT & ".TROUBLETICKET"
+      Case Common.Actions.WorkOrderMain.Insert & ".TROUBLETICKET"
         Me.CreateNewRecord()
       Case Else
         MyBase.DoAction(actionKey)

@@ -297,13 +297,13 @@ Public Class FrmOrderRelatedPackageListDetail
             Select Case PackageTypeGuid
                 Case Common.Schema.ConfigurationPackage.PackageType.Circuit
                     DoubleClickPackage_Circuit(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
-                Case Common.Schema.ConfigurationPackage.PackageType.SetDevice
+                Case Common.Schema.ConfigurationPackage.PackageType.Set_Device
                     DoubleClickPackage_SetDevice(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
                 Case Common.Schema.ConfigurationPackage.PackageType.AuthCode
                     DoubleClickPackage_AuthCode(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
-                Case Common.Schema.ConfigurationPackage.PackageType.CellPhone
+                Case Common.Schema.ConfigurationPackage.PackageType.Cell_Phone
                     DoubleClickPackage_CellPhone(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
-                Case Common.Schema.ConfigurationPackage.PackageType.GeneralTask
+                Case Common.Schema.ConfigurationPackage.PackageType.General_Task
                     DoubleClickPackage_GeneralTask(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
                 ' A package type outside the five handled cases only shows an error.
                 Case Else

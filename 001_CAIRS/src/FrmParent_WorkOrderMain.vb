@@ -640,8 +640,8 @@ Public Class FrmParent_WorkOrderMain
     Private Sub LoadContactInfo()
         ' The order and billing account keys are read from the current model values, not from
         ' WorkOrderInfo.
-        Dim workOrderGuid As Guid = GuidHelper.ObjectToGuid(AMC.Model.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.RecordGuid.ToString, True, False, False))
-        Dim accountGuid As Guid = GuidHelper.ObjectToGuid(AMC.Model.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.BillingAccountGuid.ToString, True, False, False))
+        Dim workOrderGuid As Guid = GuidHelper.ObjectToGuid(AMC.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.RecordGuid.ToString, True, False, False))
+        Dim accountGuid As Guid = GuidHelper.ObjectToGuid(AMC.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.BillingAccountGuid.ToString, True, False, False))
         m_frmContactInfo.LoadDataAsync(workOrderGuid, accountGuid)
     End Sub
 
@@ -663,7 +663,7 @@ Public Class FrmParent_WorkOrderMain
         Try
             ' GuidFieldValue is the current order's GUID, so reports run against the saved
             ' order.
-            Dim templateMainBuilder As New Builder(CustomReportTemplateMain.SystemID.WorkOrder, GuidFieldValue)
+            Dim templateMainBuilder As New Builder(CustomReportTemplateMain.SystemID.Orders_And_Troubles, GuidFieldValue)
             If templateMainBuilder.UserSelectReport(Me) Then
                 templateMainBuilder.GenerateReportAsync()
             End If
@@ -891,7 +891,7 @@ Public Class FrmParent_WorkOrderMain
     ''' </summary>
     Private Sub ClickSetDevice()
         If m_frmDetails IsNot Nothing Then
-            Dim AMB As New FrmSetManagementNew(New Callback(AddressOf ReloadRecords), New ActionSetBase(New Actions.ConfiguredSetDevice), SetManagementDerived.ConfigurationType.Primary) _
+            Dim AMB As New FrmSetManagementNew(New Callback(AddressOf ReloadRecords), New ActionSetBase(New Actions.ConfiguredSetDevice), SetManagementDerived.ConfigurationType.ConfiguredSet) _
             With {
                 .WorkOrderGUID = m_WorkOrderGUID,
                 .WorkOrderNumber = m_WorkOrderNumber,
@@ -927,7 +927,7 @@ Public Class FrmParent_WorkOrderMain
 
     Private Sub ClickMLHuntGroupMember()
         If m_frmDetails IsNot Nothing Then
-            Dim AMB As New FrmSetManagementNew(New Callback(AddressOf ReloadRecords), New ActionSetBase(New Actions.MultilineHuntGroupManagment), SetManagementDerived.ConfigurationType.MlhgMember)
+            Dim AMB As New FrmSetManagementNew(New Callback(AddressOf ReloadRecords), New ActionSetBase(New Actions.MultilineHuntGroupManagment), SetManagementDerived.ConfigurationType.MultiLineHuntMember)
             AMB.WorkOrderGUID = m_WorkOrderGUID
             AMB.WorkOrderNumber = m_WorkOrderNumber
             AMB.WorkOrderInfo = DetailForm.WorkOrderClass.WorkOrderInfo
@@ -937,7 +937,7 @@ Public Class FrmParent_WorkOrderMain
 
     Private Sub ClickMLHuntGroup()
         If m_frmDetails IsNot Nothing Then
-            Dim AMB As New FrmSetManagementNew(New Callback(AddressOf ReloadRecords), New ActionSetBase(New Actions.MultilineHuntGroupManagment), SetManagementDerived.ConfigurationType.MlhgCabinetHead)
+            Dim AMB As New FrmSetManagementNew(New Callback(AddressOf ReloadRecords), New ActionSetBase(New Actions.MultilineHuntGroupManagment), SetManagementDerived.ConfigurationType.MultiLineHuntPrimary)
             AMB.WorkOrderGUID = m_WorkOrderGUID
             AMB.WorkOrderNumber = m_WorkOrderNumber
             AMB.WorkOrderInfo = DetailForm.WorkOrderClass.WorkOrderInfo

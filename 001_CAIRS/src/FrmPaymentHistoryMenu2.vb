@@ -49,7 +49,7 @@ Public Class FrmPaymentHistoryMenu2
         ' Other view names are used as the group-by field name, so they must match column names
         ' exactly.
         myList.ViewList.Add(Fields.PaymentDate.ToString)
-        myList.ViewList.Add(Fields.FiscalYear.ToString)
+        myList.ViewList.Add(Fields.Fiscal_Year.ToString)
         myList.ViewList.Add(Fields.Program.ToString)
         myList.ViewList.Add(Fields.PayerCode.ToString)
         myList.ViewList.Add(Fields.DollarAmountDue.ToString)

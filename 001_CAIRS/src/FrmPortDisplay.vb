@@ -87,13 +87,13 @@ Public Class FrmPortDisplay
         ElseIf m_PortViewStyle = PortViewStyle.PortShowActive Then
 
 
-            l_uniqueBand = m_treeController.PrimaryBand.AddChildBand(New UniqueActionSet(New PortAssigned(), Nothing), False)
+            l_uniqueBand = m_treeController.PrimaryBand.AddChildBand(New UniqueActionSet(New Unique.CAIRS.Common.Actions.PortAssigned(), Nothing), False)
             l_uniqueBand.ParentRowSearchColumns.Add(New UniqueModelStateItem("GUID"))
             l_uniqueBand.BandCaption = "Active Ports"
 
         ElseIf m_PortViewStyle = PortViewStyle.PortShowSpare Then
 
-            l_uniqueBand = m_treeController.PrimaryBand.AddChildBand(New UniqueActionSet(New PortAvailable(), Nothing), False)
+            l_uniqueBand = m_treeController.PrimaryBand.AddChildBand(New UniqueActionSet(New Unique.CAIRS.Common.Actions.PortAvailable(), Nothing), False)
             l_uniqueBand.ParentRowSearchColumns.Add(New UniqueModelStateItem("GUID"))
             l_uniqueBand.BandCaption = "Spare Ports"
 
@@ -170,10 +170,10 @@ Public Class FrmPortDisplay
             ' This instance is only used to build the GUID field name.
             Dim l_portGroup As New Unique.CAIRS.Common.Schema.PortGroup()
             ' fill in the key to the PortGroup
-            e.rowManagerForNewRow.UpdateFieldIfFound(PortDetail.Fields.PortGroupGUID.ToString(), e.rowManagerForNewRow.ParentRowManager(l_portGroup.Fn(Unique.CAIRS.Common.Schema.PortGroup.Fields.GUID, False)))
+            e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortGroupGUID.ToString(), e.rowManagerForNewRow.ParentRowManager(l_portGroup.Fn(Unique.CAIRS.Common.Schema.PortGroup.Fields.GUID, False)))
 
             ' default as being not null (node port availability status)
-            e.rowManagerForNewRow.UpdateFieldIfFound(PortDetail.Fields.AvailInd.ToString(), CByte(0))
+            e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.PortDetail.Fields.AvailInd.ToString(), CByte(0))
         End If
 
     End Sub
@@ -224,12 +224,12 @@ Public Class FrmPortDisplay
         Dim l_portDetail As New PortDetail()
         Dim l_newParentPortGroup As New Unique.CAIRS.Common.Schema.PortGroup
 
-        Dim l_guidIgnoreTrue As Guid = CType(firstSelectedRow.Cells(l_portDetail.Fn(PortDetail.Fields.PortGroupGUID, False)).Value, Guid)
+        Dim l_guidIgnoreTrue As Guid = CType(firstSelectedRow.Cells(l_portDetail.Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortGroupGUID, False)).Value, Guid)
 
         ' On a port row the target is that port's group. On a group row the target is the group
         ' itself.
         If dropRow.HasParent() Then
-            selectedRowGuid = CType(dropRow.Cells(l_portDetail.Fn(PortDetail.Fields.PortGroupGUID, False)).Value, Guid)
+            selectedRowGuid = CType(dropRow.Cells(l_portDetail.Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortGroupGUID, False)).Value, Guid)
             If selectedRowGuid = l_guidIgnoreTrue Then
                 Return
             End If
@@ -261,7 +261,7 @@ Public Class FrmPortDisplay
             For Each row As UltraGridRow In selectedRows
                 ' This only changes grid cells. The move is persisted by saveParent below, so
                 ' MdiParent must be a Frm_SwitchMain.
-                row.Cells(l_portDetail.Fn(PortDetail.Fields.PortGroupGUID, False)).Value = selectedRowGuid
+                row.Cells(l_portDetail.Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortGroupGUID, False)).Value = selectedRowGuid
             Next
 
         End If

@@ -305,14 +305,14 @@ Public Class FrmProfileMenuActionListDetail
 
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.MenuKEY, False)) = key
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.Disabled, False)) = False
-                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.SecurityGroupGUID, False)) = Me.m_profileGuid
+                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.ProfileGUID, False)) = Me.m_profileGuid
                         ' This is the same value as mc_SystemIDCairsDotNet, which was used to
                         ' select the existing rows.
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.SystemID, False)) = 0
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.IsDataUpdatePending, False)) = True
 
                         ' And assign new pk 
-                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.ProfileMenuKey, False)) = Guid.NewGuid
+                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.MenuKey, False)) = Guid.NewGuid
 
                         dtThisMenu.Rows.Add(drThis)
 
@@ -575,11 +575,11 @@ Public Class FrmProfileMenuActionListDetail
     End Sub
     Private Sub BuildDataActionGroupObjects_UpdateDisplayProperties(ByVal dtGroupActions As DataTable, ByVal schActionSecurity As ActionSecurity)
         ' The action primary key is a useful column to pass along
-        Dim dcAction As DataColumn = dtGroupActions.Columns(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.DataActionKEY))
+        Dim dcAction As DataColumn = dtGroupActions.Columns(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.RootAction))
         Properties.ColumnVisible(dcAction) = True
 
         ' The action group name is a useful column to pass along
-        Dim dcGroupName As DataColumn = dtGroupActions.Columns(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.PrivilegeActionGroupName))
+        Dim dcGroupName As DataColumn = dtGroupActions.Columns(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Action_Group_Name))
         Properties.ColumnVisible(dcGroupName) = True
 
     End Sub
@@ -588,10 +588,10 @@ Public Class FrmProfileMenuActionListDetail
         Dim dtActions As DataTable = dsActions.Tables(0)
 
         Dim schAssoc As New ProfileActionAssociation()
-        Dim strActionNameKey As String = schAssoc.Fn(ProfileActionAssociation.Fields.DataActionKEY, False)
+        Dim strActionNameKey As String = schAssoc.Fn(ProfileActionAssociation.Fields.ActionKey, False)
         Dim intActionItemKeyIdx As Integer = dtActions.Columns(strActionNameKey).Ordinal
-        Dim intEnabledIdx As Integer = dtActions.Columns(schAssoc.Fn(ProfileActionAssociation.Fields.EnabledFLAG, False)).Ordinal
-        Dim intVisibleIdx As Integer = dtActions.Columns(schAssoc.Fn(ProfileActionAssociation.Fields.VisibleFLAG, False)).Ordinal
+        Dim intEnabledIdx As Integer = dtActions.Columns(schAssoc.Fn(ProfileActionAssociation.Fields.Enabled, False)).Ordinal
+        Dim intVisibleIdx As Integer = dtActions.Columns(schAssoc.Fn(ProfileActionAssociation.Fields.Visible, False)).Ordinal
         Dim strActionClassName As String
 
         Me.m_dictDataActions = New Dictionary(Of String, DataRow)
@@ -760,10 +760,10 @@ Public Class FrmProfileMenuActionListDetail
         Dim schAction As New ActionSecurity
         Dim strActionClass As String
         Dim typeObject As Unique.DTO.Table.ActionSecurity.SecurityObjectType
-        strActionClass = activeActionRow.Cells(schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.DataActionKEY)).Value.ToString
+        strActionClass = activeActionRow.Cells(schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.RootAction)).Value.ToString
         ' The cell holds the SecurityObjectType value written into the group row, so the cast
         ' returns the same group key.
-        typeObject = CType(activeActionRow.Cells(schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.InterfaceObjectTYPE)).Value, Unique.DTO.Table.ActionSecurity.SecurityObjectType)
+        typeObject = CType(activeActionRow.Cells(schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.Group_Type)).Value, Unique.DTO.Table.ActionSecurity.SecurityObjectType)
 
         Me.LoadDataForRelatedActionMenus_DoLoad_AddRows(strActionClass, typeObject, schAssoc, dtAssoc)
     End Sub
@@ -881,23 +881,23 @@ Public Class FrmProfileMenuActionListDetail
         Dim schProfileAssociation As New Schema.ProfileActionAssociation
         Dim dsAllSettings As DataSet = CType(Me.m_modelActions.HashTable("DataSet"), DataSet)
         Dim dtAllSettings As DataTable = dsAllSettings.Tables(0)
-        Dim intAllActionsEnabledColumn As Integer = dtAllSettings.Columns(schProfileAssociation.Fn(ProfileActionAssociation.Fields.EnabledFLAG, False)).Ordinal
-        Dim intAllActionsVisibleColumn As Integer = dtAllSettings.Columns(schProfileAssociation.Fn(ProfileActionAssociation.Fields.VisibleFLAG, False)).Ordinal
+        Dim intAllActionsEnabledColumn As Integer = dtAllSettings.Columns(schProfileAssociation.Fn(ProfileActionAssociation.Fields.Enabled, False)).Ordinal
+        Dim intAllActionsVisibleColumn As Integer = dtAllSettings.Columns(schProfileAssociation.Fn(ProfileActionAssociation.Fields.Visible, False)).Ordinal
 
         Dim dsActionChanges As DataSet = Me.m_dsAllActions.GetChanges
         Dim dtActionChanges As DataTable = dsActionChanges.Tables(0)
 
         Dim schGroups As New ActionSecurity()
         Dim lstDataColumnsEnabled As New List(Of DataColumn)
-        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)))
-        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.InsertOPERATION)))
-        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.ListOPERATION)))
-        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)))
-        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.DeleteOPERATION)))
+        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)))
+        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Add)))
+        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_List)))
+        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)))
+        lstDataColumnsEnabled.Add(dtActionChanges.Columns(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Delete)))
 
         For Each drActions As DataRow In dtActionChanges.Rows
-            Dim actionKey As String = drActions(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.DataActionKEY)).ToString
-            Dim groupType As Unique.DTO.Table.ActionSecurity.SecurityObjectType = CType(drActions(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.InterfaceObjectTYPE)), Unique.DTO.Table.ActionSecurity.SecurityObjectType)
+            Dim actionKey As String = drActions(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.RootAction)).ToString
+            Dim groupType As Unique.DTO.Table.ActionSecurity.SecurityObjectType = CType(drActions(schGroups.Fn(Unique.DTO.Table.ActionSecurity.Fields.Group_Type)), Unique.DTO.Table.ActionSecurity.SecurityObjectType)
             Dim groupForThisAction As GroupActionRecords = Me.m_dictGroupActionData(actionKey)
 
             For Each dcGroup As DataColumn In lstDataColumnsEnabled
@@ -922,9 +922,9 @@ Public Class FrmProfileMenuActionListDetail
                         ' is created in the server dataset. The default flags are overwritten at
                         ' once by 1166 and 1167.
                         drEnabledMenuDataRow = dtAllSettings.NewRow
-                        drEnabledMenuDataRow(schProfileAssociation.Fn(ProfileActionAssociation.Fields.DataActionKEY, False)) = enabledPrimaryKey
+                        drEnabledMenuDataRow(schProfileAssociation.Fn(ProfileActionAssociation.Fields.ActionKey, False)) = enabledPrimaryKey
                         ' For now, assign the guid for the secondary key - thus, edits must be saved in total before changing action.
-                        drEnabledMenuDataRow(schProfileAssociation.Fn(ProfileActionAssociation.Fields.SecurityGroupGUID, False)) = Me.m_profileGuid
+                        drEnabledMenuDataRow(schProfileAssociation.Fn(ProfileActionAssociation.Fields.ProfileGUID, False)) = Me.m_profileGuid
                         drEnabledMenuDataRow(intAllActionsEnabledColumn) = False
                         drEnabledMenuDataRow(intAllActionsVisibleColumn) = True
                         dtAllSettings.Rows.Add(drEnabledMenuDataRow)
@@ -1054,8 +1054,8 @@ Public Class FrmProfileMenuActionListDetail
     End Sub
     Private Sub m_ugrdActions_AfterCellUpdate(sender As Object, e As CellEventArgs) Handles m_ugrdActions.AfterCellUpdate
         Dim schAction As New ActionSecurity
-        Dim strActionKeyField As String = schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.DataActionKEY)
-        Dim strGroupField As String = schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.InterfaceObjectTYPE)
+        Dim strActionKeyField As String = schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.RootAction)
+        Dim strGroupField As String = schAction.Fn(Unique.DTO.Table.ActionSecurity.Fields.Group_Type)
 
         Dim strPrimaryKey As String = e.Cell.Row.Cells(strActionKeyField).Value.ToString
         Dim objectType As Unique.DTO.Table.ActionSecurity.SecurityObjectType = CType(e.Cell.Row.Cells(strGroupField).Value, Unique.DTO.Table.ActionSecurity.SecurityObjectType)
@@ -1263,33 +1263,33 @@ Public Class FrmProfileMenuActionListDetail
             ' GenericTable groups map five operations. Association groups map only Lookup and
             ' Update, matching the HasX overrides of the Implements classes.
             Select Case group.Key
-                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.GenericTable
+                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.Basic_Actions
                     Dim iabasic As Unique.CoreBase.ActionBase.IActionBasic = DirectCast(Me.m_actionClass, Unique.CoreBase.ActionBase.IActionBasic)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.ListKey, group, Unique.DTO.Table.ActionSecurity.Fields.ListOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.SelectKey, group, Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.UpdateKey, group, Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.InsertKey, group, Unique.DTO.Table.ActionSecurity.Fields.InsertOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.DeleteKey, group, Unique.DTO.Table.ActionSecurity.Fields.DeleteOPERATION)
-                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionInterfaceOrganization
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.ListKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_List)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.SelectKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.UpdateKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.InsertKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Add)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iabasic.DeleteKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Delete)
+                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.Organization_Actions
                     Dim iaorg As Unique.CAIRS.Common.Actions.IActionOrganizationAssociation = DirectCast(Me.m_actionClass, Unique.CAIRS.Common.Actions.IActionOrganizationAssociation)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaorg.SelectOrganizationAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaorg.UpdateOrganizationAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)
-                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionProfileAssociation
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaorg.SelectOrganizationAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaorg.UpdateOrganizationAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)
+                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.Profile_Actions
                     Dim iaprof As Unique.CAIRS.Common.Actions.IActionProfileAssociation = DirectCast(Me.m_actionClass, Unique.CAIRS.Common.Actions.IActionProfileAssociation)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaprof.SelectProfileAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaprof.UpdateProfileAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)
-                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionSiteAssociation
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaprof.SelectProfileAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iaprof.UpdateProfileAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)
+                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.Site_Actions
                     Dim iasite As Unique.CAIRS.Common.Actions.IActionSiteAssociation = DirectCast(Me.m_actionClass, Unique.CAIRS.Common.Actions.IActionSiteAssociation)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasite.SelectSiteAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasite.UpdateSiteAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)
-                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionSwitchAssociation
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasite.SelectSiteAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasite.UpdateSiteAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)
+                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.Switch_Actions
                     Dim iasw As Unique.CAIRS.Common.Actions.IActionSwitchAssociation = DirectCast(Me.m_actionClass, Unique.CAIRS.Common.Actions.IActionSwitchAssociation)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasw.SelectSwitchAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasw.UpdateSwitchAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)
-                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionWorkCenterAssociation
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasw.SelectSwitchAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iasw.UpdateSwitchAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)
+                Case Unique.DTO.Table.ActionSecurity.SecurityObjectType.Work_Center_Actions
                     Dim iawc As Unique.CAIRS.Common.Actions.IActionWorkCenterAssociation = DirectCast(Me.m_actionClass, Unique.CAIRS.Common.Actions.IActionWorkCenterAssociation)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iawc.SelectWorkCenterAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.LookupOPERATION)
-                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iawc.UpdateWorkCenterAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.UpdateOPERATION)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iawc.SelectWorkCenterAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)
+                    Me.BuildActionItemListIfNeeded_AddKeysInGroup_AddKey(iawc.UpdateWorkCenterAssociationKey, group, Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)
                 Case Else
                     Throw New ApplicationException("Unrecognized group type: " & group.Key.ToString)
             End Select
@@ -1349,9 +1349,9 @@ Public Class FrmProfileMenuActionListDetail
                     ' Every menu key recorded by AddMenu must be present in dictObjMenu, or this
                     ' lookup throws KeyNotFoundException.
                     Dim menuobj As Unique.Utilities.Menu.MenuItem = dictObjMenu(kvp.Key)
-                    drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_FullMenuPath)) = menuobj.FullPath
-                    drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.CODE_ActionGroupName)) = actionMenuAssoc.Security.ActionClass.ActionGroupName
-                    drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_ActionCategory)) = actionMenuAssoc.CategoryName
+                    drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Full_Menu_Path_and_Name)) = menuobj.FullPath
+                    drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Action_Group_Name)) = actionMenuAssoc.Security.ActionClass.ActionGroupName
+                    drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Action_Category)) = actionMenuAssoc.CategoryName
 
                     If actionMenuAssoc.Security.IsLimitedToSingleKey Then
                         drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_InterfaceObjectName)) = StringManip.FormatVariableNameForDisplay(actionMenuAssoc.Security.SingleKeyTypeField.ToString)
@@ -1453,7 +1453,7 @@ Public Class FrmProfileMenuActionListDetail
 
         Public Overrides ReadOnly Property SecurityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType
             Get
-                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.GenericTable
+                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.Basic_Actions
             End Get
         End Property
     End Class
@@ -1496,7 +1496,7 @@ Public Class FrmProfileMenuActionListDetail
 
         Public Overrides ReadOnly Property SecurityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType
             Get
-                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionInterfaceOrganization
+                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.Organization_Actions
             End Get
         End Property
     End Class
@@ -1539,7 +1539,7 @@ Public Class FrmProfileMenuActionListDetail
 
         Public Overrides ReadOnly Property SecurityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType
             Get
-                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionProfileAssociation
+                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.Profile_Actions
             End Get
         End Property
     End Class
@@ -1583,7 +1583,7 @@ Public Class FrmProfileMenuActionListDetail
 
         Public Overrides ReadOnly Property SecurityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType
             Get
-                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionSiteAssociation
+                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.Site_Actions
             End Get
         End Property
     End Class
@@ -1627,7 +1627,7 @@ Public Class FrmProfileMenuActionListDetail
 
         Public Overrides ReadOnly Property SecurityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType
             Get
-                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionSwitchAssociation
+                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.Switch_Actions
             End Get
         End Property
     End Class
@@ -1670,7 +1670,7 @@ Public Class FrmProfileMenuActionListDetail
 
         Public Overrides ReadOnly Property SecurityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType
             Get
-                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.IActionWorkCenterAssociation
+                Return Unique.DTO.Table.ActionSecurity.SecurityObjectType.Work_Center_Actions
             End Get
         End Property
     End Class

@@ -247,7 +247,7 @@ Public Class FrmProjectMenu
             Case "WorkOrderProjectResourceApproval.LIST.Summary"
                 Dim vResourceApprovalStatus As New WorkProjectFullApprovalStatus
                 Dim fnStatus As String = vResourceApprovalStatus.Fn(WorkProjectFullApprovalStatus.Fields.ProjectApprovalStatus)
-                Dim closeDate As String = vResourceApprovalStatus.Fn(WorkProjectFullApprovalStatus.Fields.CloseDate)
+                Dim closeDate As String = vResourceApprovalStatus.Fn(WorkProjectFullApprovalStatus.Fields.Close_Date)
                 LoadTreeData_DoNeedsApprovalSearch(treeController, vResourceApprovalStatus.ViewName, fnStatus, closeDate)
             Case "PortalRequest.LIST.Notes"
                 LoadTreeData_DoNotesSearch(treeController)
@@ -274,19 +274,19 @@ Public Class FrmProjectMenu
     Private Sub LoadTreeData_DoComponentsSearch(ByVal treeController As ControlUtilities.GridTreeController.UniqueGridTreeController)
         Dim Search As New Group(SearchOperator.And)
         Dim view As New WorkProjectFullApprovalStatusComponents
-        AddIsClosedSearch(Search, view.ViewName, view.Fn(WorkProjectFullApprovalStatusComponents.Fields.CloseDate))
+        AddIsClosedSearch(Search, view.ViewName, view.Fn(WorkProjectFullApprovalStatusComponents.Fields.Close_Date))
         LoadTreeWithSearch(treeController, Search)
     End Sub
     Private Sub LoadTreeData_DoTCOSearch(ByVal treeController As ControlUtilities.GridTreeController.UniqueGridTreeController)
         Dim Search As New Group(SearchOperator.And)
         Dim view As New WorkProjectFullApprovalStatusTCO
-        AddIsClosedSearch(Search, view.ViewName, view.Fn(WorkProjectFullApprovalStatusTCO.Fields.CloseDate))
+        AddIsClosedSearch(Search, view.ViewName, view.Fn(WorkProjectFullApprovalStatusTCO.Fields.Close_Date))
         LoadTreeWithSearch(treeController, Search)
     End Sub
     Private Sub LoadTreeData_DoSummarySearch(ByVal treeController As ControlUtilities.GridTreeController.UniqueGridTreeController)
         Dim Search As New Group(SearchOperator.And)
         Dim view As New WorkProjectFullApprovalStatus
-        AddIsClosedSearch(Search, view.ViewName, view.Fn(WorkProjectFullApprovalStatus.Fields.CloseDate))
+        AddIsClosedSearch(Search, view.ViewName, view.Fn(WorkProjectFullApprovalStatus.Fields.Close_Date))
         LoadTreeWithSearch(treeController, Search)
     End Sub
     Private Sub AddIsClosedSearch(ByVal searchGroup As Group, ByVal tableName As String, ByVal fnCloseDate As String)

@@ -60,11 +60,11 @@ Public Class FrmRequestSchedule
         If m_treeController.ActiveRow IsNot Nothing AndAlso m_treeController.ActiveRow.Band.Index = 0 Then
             Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow = m_treeController.ActiveRow
             ' A run without a start date is refused before the confirmation prompt is shown.
-            If Not row.Cells(SetMainScriptHistory.Fields.StartDate.ToString).Value Is System.DBNull.Value Then
+            If Not row.Cells(SetMainScriptHistory.Fields.Start_Date.ToString).Value Is System.DBNull.Value Then
                 If DisplayMessage.Show("Are you sure you would like to cancel the selected request?", String.Empty, MessageBoxButtons.YesNo) = DialogResult.Yes Then
                     Try
                         Dim localState As New Unique.Utilities.ModelState("SetMainScriptHistory.UPDATE.CancelScheduledRequest")
-                        localState.HashTable("GUID") = row.Cells(SetMainScriptHistory.Fields.GUID.ToString).Value
+                        localState.HashTable("GUID") = row.Cells(SetMainScriptHistory.Fields.RequestGUID.ToString).Value
                         CAIRS.WinController.TransferControl(localState)
                         ' The grid is reloaded only after a successful cancel; on failure the
                         ' error is shown and the rows are left as they were.
@@ -93,13 +93,13 @@ Public Class FrmRequestSchedule
         Dim detailBand As ControlUtilities.GridTreeController.ZenleMexBand = treeController.PrimaryBand.AddChildBand(ChildBandActionSet, False)
         detailBand.BandCaption = "Script Arguments"
         ' Child argument rows are fetched by passing the parent row's GUID under the key "GUID".
-        detailBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(SetMainScriptHistory.Fields.GUID.ToString, "GUID"))
+        detailBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(SetMainScriptHistory.Fields.RequestGUID.ToString, "GUID"))
         ' This handler is added each time this override runs.
         AddHandler treeController.DataLoaded, AddressOf treeController_DataLoaded
     End Sub
 
     Private Sub treeController_DataLoaded(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.DataLoadedEventArgs)
-        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.StartDate.ToString).Format = "MM/dd/yyyy hh:mm:ss"
+        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.Start_Date.ToString).Format = "MM/dd/yyyy hh:mm:ss"
         TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.EndDate.ToString).Format = "MM/dd/yyyy hh:mm:ss"
         TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.EndDate.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DateTime
         ' MinValue is captured once per data load, so the earliest allowed end date is the time of

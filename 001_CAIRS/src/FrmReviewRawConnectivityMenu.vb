@@ -37,7 +37,7 @@ Partial Public Class FrmReviewRawConnectivityMenu
 
         Dim dbo As New Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.SegmentNumber))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Segment_Number))
 
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.CustomerID))
 
@@ -46,7 +46,7 @@ Partial Public Class FrmReviewRawConnectivityMenu
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Assignment))
 
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.TerminalPosition))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Terminal_Position))
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.AdditionalInfo))
 
         Return o

@@ -46,7 +46,7 @@ Partial Public Class FrmReviewTranslatedConnectivityMenu
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.AssignmentNumber))
 
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.TerminalPosition))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Terminal_Position))
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Allotted))
 
 

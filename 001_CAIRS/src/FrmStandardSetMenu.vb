@@ -181,7 +181,7 @@ Public Class FrmStandardSetMenu
     ''' </summary>
     Public Shared Sub AddSwitchSpecificRelatedActions(actionGroup As Unique.CAIRS.Common.Actions.ActionSecurityGroup)
         'add actions for CALTETIX 3C
-        If Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.CALTETIX3C) Then
+        If Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.CALTETIX_3C) Then
             actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.CALTETIXDevice, "CALTETIX 3C")
             actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.CALTETIXStation, "CALTETIX 3C")
             actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.CALTETIXStationAddress, "CALTETIX 3C")
@@ -193,7 +193,7 @@ Public Class FrmStandardSetMenu
         End If
 
         'all these actions should be available for cisco and standard cisco set devices
-        If Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowStandardSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.Cisco) Then
+        If Unique.Framework.SystemSetting.Data.ApplicationData.Settings.ShowStandardSwitchTypeMenu(Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager) Then
             actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.CiscoPhone, "Cisco Phone")
             actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.CiscoDirectory, "Cisco Phone")
             actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.CiscoDeviceInformationGroup, "Cisco Phone")

@@ -262,7 +262,7 @@ Public Class FrmSubscriberMain
 
     Private Sub GetPrePasswordStuff()
         m_dsDisplay = AMC.DisplayData
-        m_username = StringManip.ObjectToString(m_dsDisplay.Tables(0).Rows(0)(m_vwSubMain.Fn(Schema.View.SubscriberBillingAccountView.Fields.SubscriberAuthLogin_Name, False)))
+        m_username = StringManip.ObjectToString(m_dsDisplay.Tables(0).Rows(0)(m_vwSubMain.Fn(Schema.View.SubscriberBillingAccountView.Fields.User_Name, False)))
         ' This always sets Forms authentication, so PasswordButtonEnableOrDisable enables
         ' ResetPassword whenever it runs, and the Windows branches below are reached only if
         ' m_authType is changed elsewhere.
@@ -280,7 +280,7 @@ Public Class FrmSubscriberMain
         Dim iPicker As Integer
         Dim en As New Utilities.Encrypt
         Dim dsDisplay As DataSet = AMC.DisplayData
-        Dim fld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthLogin_Name, False)
+        Dim fld As String = objSubMain.Fn(SubscriberMain.Fields.User_Name, False)
         Dim userName As String = IsItDBNull.GetString(dsDisplay.Tables(0).Rows(0)(fld), False)
         Dim goAheadWithReset As Boolean = True
         Dim dialog As frmDialog = New frmDialog
@@ -408,9 +408,9 @@ Public Class FrmSubscriberMain
         Dim sql As New ModelState("Subscribers.SELECT")
         Dim dsDisplay As DataSet = AMC.DisplayData
         Dim objSubMain As New SubscriberMain
-        Dim userNameField As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthLogin_Name, False)
-        Dim pwFld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthPassword, False)
-        Dim idFIeld As String = objSubMain.Fn(SubscriberMain.Fields.PkfldSubscriberAutoID, False)
+        Dim userNameField As String = objSubMain.Fn(SubscriberMain.Fields.User_Name, False)
+        Dim pwFld As String = objSubMain.Fn(SubscriberMain.Fields.Password, False)
+        Dim idFIeld As String = objSubMain.Fn(SubscriberMain.Fields.GUID, False)
         Dim initPWFld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthInitialPwdValue, False)
         Dim userName As String = IsItDBNull.GetString(dsDisplay.Tables(0).Rows(0)(userNameField), False)
 
@@ -512,7 +512,7 @@ Public Class FrmSubscriberMain
             SaveAll(False)
         End If
 
-        Dim subId As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.PkfldSubscriberAutoID.ToString, True, False, False), Guid)
+        Dim subId As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.GUID.ToString, True, False, False), Guid)
         Dim sql As New ModelState("SetMain.UPDATE.SetSubscriber")
         sql.HashTable.Add("SubscriberGUID", subId)
         sql.HashTable.Add("Device", deviceGUID)
@@ -567,15 +567,15 @@ Public Class FrmSubscriberMain
         ' SpeedDial, and anything else gives Undefined.
         If CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.HasHuntGroup.ToString), Boolean) Then
             If CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.HasMultipleRecords.ToString), Boolean) Then
-                config = SetManagementDerived.ConfigurationType.MultiLineHuntGroup
+                config = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
             Else
                 config = SetManagementDerived.ConfigurationType.SingleLineHuntGroup
             End If
         Else
             If CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.HasSpdialGroups.ToString), Boolean) Then
-                config = SetManagementDerived.ConfigurationType.SpeedDial
+                config = SetManagementDerived.ConfigurationType.SpeedDialGroup
             Else
-                config = SetManagementDerived.ConfigurationType.Undefined
+                config = SetManagementDerived.ConfigurationType.ConfiguredSet
             End If
         End If
         ' The switch type is stored as a byte and converted to the SwitchType enum.
@@ -585,10 +585,10 @@ Public Class FrmSubscriberMain
 
         Select Case config
 
-            Case SetManagementDerived.ConfigurationType.MultiLineHuntGroup, SetManagementDerived.ConfigurationType.SingleLineHuntGroup
+            Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary, SetManagementDerived.ConfigurationType.SingleLineHuntGroup
                 frm = New FrmSetManagementNew(Nothing, New Unique.CAIRS.Common.ActionSetBase(New Actions.MultilineHuntGroupManagment), switchGuid, swType, config, False)
 
-            Case SetManagementDerived.ConfigurationType.SpeedDial
+            Case SetManagementDerived.ConfigurationType.SpeedDialGroup
                 frm = New FrmSetManagementNew(Nothing, New Unique.CAIRS.Common.ActionSetBase(New Actions.SpeedDialGroupManagement), switchGuid, swType, config, False)
 
             Case Else
@@ -644,7 +644,7 @@ Public Class FrmSubscriberMain
         ' carries the current subscriber GUID and the work order data. The recursion stops after
         ' one level because the field is set to Nothing first.
         If m_frmBillingAccount Is Nothing Then
-            Dim subGUID As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.PkfldSubscriberAutoID.ToString, True, False, False), Guid)
+            Dim subGUID As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.GUID.ToString, True, False, False), Guid)
             m_frmBillingAccount = New FrmBillingAccountMain(AddressOf CallBack, 0, Nothing, subGUID)
             m_frmBillingAccount.WorkOrderGUID = WorkOrderGUID
             m_frmBillingAccount.WorkOrderNumber = WorkOrderNumber
@@ -665,7 +665,7 @@ Public Class FrmSubscriberMain
         ' The removal call is made only when an account is linked. The form is not refreshed
         ' afterwards.
         If Not Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.FkFldBAID.ToString, True, False, False) Is DBNull.Value Then
-            Dim subscriberGuid As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.PkfldSubscriberAutoID.ToString, True, False, False), Guid)
+            Dim subscriberGuid As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.GUID.ToString, True, False, False), Guid)
             Dim sql As New ModelState("Subscribers.UPDATE.RemoveAccountFromSubscriber")
             sql.HashTable.Item("SubscriberGUID") = subscriberGuid
             Try
@@ -730,14 +730,14 @@ Public Class FrmSubscriberMain
         If Me.AMC.IsNewRecord Then
             ' Only new records are defaulted to Official. m_dsDisplay must already have been
             ' filled by GetPrePasswordStuff.
-            m_dsDisplay.Tables(0).Rows(0)(Schema.SubscriberMain.Fields.SubscriberAccountType.ToString) = Schema.SubscriberMain.Account_Type.Official
+            m_dsDisplay.Tables(0).Rows(0)(Schema.SubscriberMain.Fields.Account_Type.ToString) = Schema.SubscriberMain.Account_Type.Official
         End If
     End Sub
 
     Private Sub EnsureSubscriberHasPassword()
         Dim objSubMain As New SubscriberMain
-        Dim userNameField As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthLogin_Name, False)
-        Dim pwFld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthPassword, False)
+        Dim userNameField As String = objSubMain.Fn(SubscriberMain.Fields.User_Name, False)
+        Dim pwFld As String = objSubMain.Fn(SubscriberMain.Fields.Password, False)
         Dim pwIsSystemDefaultFld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthInitialPwdValue, False)
         Dim en As New Utilities.Encrypt
 
@@ -789,7 +789,7 @@ Public Class FrmSubscriberMain
 
     Protected Overrides Sub UpdatingFormCaption(ByVal e As FrmGenericEditDetails.UpdateFormCaptionEventArgs)
         ' The caption follows the subscriber's last name when that column can supply it.
-        If e.UpdateCaptionByColumnName(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.SubscriberUser_last_name.ToString, False, False) Then
+        If e.UpdateCaptionByColumnName(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Last_Name.ToString, False, False) Then
             e.Handled = True
         End If
     End Sub
@@ -820,10 +820,10 @@ Public Class FrmSubscriberMain
         Dim showFormResult As Boolean = MyBase.ShowAddNewForm()
         If Not showFormResult Then Return False
 
-        m_frmDetails(Schema.SubscriberMain.Fields.SubscriberAuthLogin_Name.ToString, True, False) = userName
-        m_frmDetails(Schema.SubscriberMain.Fields.Sub_FirstName.ToString, True, False) = firstName
-        m_frmDetails(Schema.SubscriberMain.Fields.SubscriberUser_last_name.ToString, True, False) = lastName
-        m_frmDetails(Schema.SubscriberMain.Fields.Sub_EmailAddress.ToString, True, False) = emailAddress
+        m_frmDetails(Schema.SubscriberMain.Fields.User_Name.ToString, True, False) = userName
+        m_frmDetails(Schema.SubscriberMain.Fields.First_Name.ToString, True, False) = firstName
+        m_frmDetails(Schema.SubscriberMain.Fields.Last_Name.ToString, True, False) = lastName
+        m_frmDetails(Schema.SubscriberMain.Fields.Email_Address.ToString, True, False) = emailAddress
         Dim comments = $"Active Directory Unit: {adOrganization}"
         Dim maxLen = m_frmDetails.FieldMaxLength(Schema.SubscriberMain.Fields.Comments.ToString)
         ' A maximum length of zero or Nothing skips the truncation. Otherwise the text is cut to

@@ -339,8 +339,8 @@ Public Class FrmSwitchConnectionDetails
                 Case Unique.DTO.Table.SwitchConnection.ConnectionType.Serial
                     If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.LocalPort.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Baud.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.DataBits.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.StopBits.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Data_Bits.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Stop_Bits.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.RTS.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.XonXoff.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Parity.ToString) IsNot DBNull.Value Then
@@ -360,8 +360,8 @@ Public Class FrmSwitchConnectionDetails
                 Case Unique.DTO.Table.SwitchConnection.ConnectionType.IP_SSH
                     If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Port.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.UserName.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.AccessCode.ToString) IsNot DBNull.Value Then
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.User_Name.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Access_Code.ToString) IsNot DBNull.Value Then
                         Return True
                     Else
                         DisplayMessage.Show("This IP_SSH connection type is not set up correctly. Please open this connection and fill out the IP, Port, User Name, and Access Code fields.")
@@ -393,8 +393,8 @@ Public Class FrmSwitchConnectionDetails
     Private Sub m_grid_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles m_grid.InitializeRow
         e.Row.Cells("SMA").Appearance.TextHAlign = HAlign.Center
         ' A DBNull DedicatedSMA counts as not dedicated, and the SMA cell is left without text.
-        If Not e.Row.Cells(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.DedicatedSMA.ToString).Value Is DBNull.Value AndAlso _
-            CBool(e.Row.Cells(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.DedicatedSMA.ToString).Value) Then
+        If Not e.Row.Cells(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Dedicated_SMA.ToString).Value Is DBNull.Value AndAlso _
+            CBool(e.Row.Cells(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Dedicated_SMA.ToString).Value) Then
             e.Row.Cells("SMA").Value = "SMA"
         End If
     End Sub

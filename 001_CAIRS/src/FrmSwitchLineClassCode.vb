@@ -32,7 +32,7 @@ Public Class FrmSwitchLineClassCode
     ''' A new row takes the searched switch's GUID, so it is stored under the switch being viewed.
     ''' </summary>
     Private Sub m_treeController_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.Switch_GUID.ToString, m_treeController.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.SwitchGUID.ToString, m_treeController.PrimarySearchGuid)
     End Sub
 
     ''' <summary>

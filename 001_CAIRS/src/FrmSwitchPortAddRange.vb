@@ -245,16 +245,16 @@ Public Class FrmSwitchPortAddRange
         Public Function BuildPortDetailSearch() As Search.Group
             Dim grpSearch As New Search.Group()
             Dim infoPortDetail As New Common.Schema.PortDetail
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.CardType, False), "=", CByte(m_helpRange.Values.CardType), DbType.Byte))
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.StartOption, False), "=", CByte(m_helpRange.Values.StartOption), DbType.Byte))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Card_Type, False), "=", CByte(m_helpRange.Values.CardType), DbType.Byte))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Start_Option, False), "=", CByte(m_helpRange.Values.StartOption), DbType.Byte))
             grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Bad, False), "=", m_helpRange.Values.Bad, DbType.Boolean))
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.CardName, False), "=", m_helpRange.Values.CardName))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Card_Name, False), "=", m_helpRange.Values.CardName))
             ' PortName bounds are compared with >= and <= on the text, so any port in the group
             ' whose name falls between the two ends matches, not only names the mask would
             ' generate.
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.PortName, False), ">=", m_helpRange.Values.BeginningPortName))
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.PortName, False), "<=", m_helpRange.Values.EndingPortName))
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.MultiModeServiceType, False), "=", CByte(m_helpRange.Values.MultiModeServiceType), DbType.Byte))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), ">=", m_helpRange.Values.BeginningPortName))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), "<=", m_helpRange.Values.EndingPortName))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Multi_Mode_Service_Type, False), "=", CByte(m_helpRange.Values.MultiModeServiceType), DbType.Byte))
 
             Return grpSearch
         End Function
@@ -660,9 +660,9 @@ Public Class FrmSwitchPortAddRange
         Dim dsRange As DataSet = RangeResult.DataSetForRange
         amcPortRange.Initialize(dsRange, 0, False)
 
-        Display.Properties.ColumnDropdownIsPreloaded(dsRange.Tables(0).Columns(Common.Schema.PortDetail.Fields.CardType.ToString())) = True
-        Display.Properties.ColumnDropdownIsPreloaded(dsRange.Tables(0).Columns(Common.Schema.PortDetail.Fields.StartOption.ToString())) = True
-        Display.Properties.ColumnDropdownIsPreloaded(dsRange.Tables(0).Columns(Common.Schema.PortDetail.Fields.MultiModeServiceType.ToString())) = True
+        Display.Properties.ColumnDropdownIsPreloaded(dsRange.Tables(0).Columns(Common.Schema.PortDetail.Fields.Card_Type.ToString())) = True
+        Display.Properties.ColumnDropdownIsPreloaded(dsRange.Tables(0).Columns(Common.Schema.PortDetail.Fields.Start_Option.ToString())) = True
+        Display.Properties.ColumnDropdownIsPreloaded(dsRange.Tables(0).Columns(Common.Schema.PortDetail.Fields.Multi_Mode_Service_Type.ToString())) = True
 
     End Sub
 

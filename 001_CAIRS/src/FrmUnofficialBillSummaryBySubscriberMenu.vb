@@ -55,7 +55,7 @@ Public Class FrmUnofficialBillSummaryBySubscriberMenu
             .BannerImage = My.Resources.Images.Summary_by_Sub_24
             .Caption = My.Resources.Strings.USBTitle
             .ViewList.Add(mc_BillingPeriod)
-            .ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.AccountNumber))
+            .ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.Account_Number))
             .ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.AccountName))
             .ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.BillType))
             .ViewList.Add(mc_DefaultCustomGroupByViewName)

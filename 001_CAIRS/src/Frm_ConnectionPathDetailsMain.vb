@@ -14,6 +14,8 @@ Imports Infragistics.Win.UltraWinToolbars
 Public Class Frm_ConnectionPathDetailsMain
     Inherits FrmGenericEditMain
 
+    'Required by the Windows Form Designer (its Dispose disposes it).
+    Private components As System.ComponentModel.IContainer
     Private m_frmTerminalAppearances As FrmTab_TerminalAppearances
     Private m_frmConnectivity As FrmCrossConnect
     Private m_launchAssnType As Schema.View.AssignmentList.AssignmentType
@@ -233,16 +235,16 @@ Public Class Frm_ConnectionPathDetailsMain
         Dim aSet As ActionSetBase
         If CBool(setMgmtTable.Rows(0)(Schema.View.SetManagement.Fields.IsHuntGroup.ToString)) Then
             If CBool(setMgmtTable.Rows(0)(Schema.View.SetManagement.Fields.IsUseAsConfig.ToString)) Then
-                [cType] = Schema.SetManagementDerived.ConfigurationType.ConfigHuntGroup
+                [cType] = Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
             Else
-                [cType] = Schema.SetManagementDerived.ConfigurationType.HuntGroup
+                [cType] = Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
             End If
             aSet = New ActionSetBase(New Actions.MultilineHuntGroupManagment)
         ElseIf CBool(setMgmtTable.Rows(0)(Schema.View.SetManagement.Fields.IsSpeedDialGroup.ToString)) Then
             [cType] = Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup
             aSet = New ActionSetBase(New Actions.SpeedDialGroupManagement)
         Else
-            [cType] = Schema.SetManagementDerived.ConfigurationType.SetDevice
+            [cType] = Schema.SetManagementDerived.ConfigurationType.ConfiguredSet
             aSet = New ActionSetBase(New Actions.ConfiguredSetDevice)
         End If
 

@@ -81,7 +81,7 @@ Public Class Frm_SwitchMain
         Public Shared Function ClassOfRestrictionName(switchType As SwitchType) As String
             Select Case switchType
                 Case SwitchType.EWSD : Return My.Resources.Messages.SwitchClassOfRestrictionName_EWSD
-                Case SwitchType.CS1000 : Return My.Resources.Messages.SwitchClassOfRestrictionGUID_CS1000
+                Case SwitchType.CS1000_M1 : Return My.Resources.Messages.SwitchClassOfRestrictionGUID_CS1000
                 Case SwitchType.Avaya : Return My.Resources.Messages.SwitchClassOfRestrictionName_Avaya
                 Case Else : Return My.Resources.Messages.SwitchClassOfRestrictionName
             End Select
@@ -94,7 +94,7 @@ Public Class Frm_SwitchMain
             Select Case switchType
                 Case SwitchType.EWSD : Return My.Resources.Messages.SwitchPortName_EWSD
                 Case SwitchType.CS2100, SwitchType.CS2001 : Return My.Resources.Messages.SwitchPortName_CS2100
-                Case SwitchType.CS1000 : Return My.Resources.Messages.SwitchPortName_CS1000
+                Case SwitchType.CS1000_M1 : Return My.Resources.Messages.SwitchPortName_CS1000
                 Case Else : Return My.Resources.Messages.SwitchPortName
             End Select
         End Function
@@ -192,7 +192,7 @@ Public Class Frm_SwitchMain
         InitializeComponent()
 
         ' Hides every type-specific group until a switch record supplies its type.
-        UpdateToolbarBySwitchType(SwitchType.None)
+        UpdateToolbarBySwitchType(SwitchType.Unknown)
         m_lstNotify = New Queue(Of IDisposable)
     End Sub
 
@@ -213,9 +213,9 @@ Public Class Frm_SwitchMain
     ''' Mitel, Cisco and AS5300.
     ''' </summary>
     Private Shared Function ShowLegacySwitchSettings(typeOfSwitch As SwitchType) As Boolean
-        If typeOfSwitch = SwitchType.None Then Return False
+        If typeOfSwitch = SwitchType.Unknown Then Return False
         Select Case typeOfSwitch
-            Case SwitchType.CALTETIX, SwitchType.Mitel, SwitchType.Cisco : Return False
+            Case SwitchType.CALTETIX_3C, SwitchType.Mitel, SwitchType.Unified_Communications_Manager : Return False
         End Select
         Return typeOfSwitch <> SwitchType.AS5300
     End Function
@@ -247,8 +247,8 @@ Public Class Frm_SwitchMain
         helper.FinishNewGroup(CustomKeys.ConfiguredSetsGroup, "Configured Sets", False)
 
         helper.BeginNewGroup()
-        helper.AddStateButtonTool(CustomKeys.ShowClassOfService, CustomKeys.ClassOfServiceName(SwitchType.None), My.Resources.Images.CoS_32, RibbonToolSize.Large, Nothing, "StaySelected", False)
-        helper.AddStateButtonTool(CustomKeys.ShowClassOfRestriction, CustomKeys.ClassOfRestrictionName(SwitchType.None), My.Resources.Images.LCC_32, RibbonToolSize.Large, Nothing, "StaySelected", False)
+        helper.AddStateButtonTool(CustomKeys.ShowClassOfService, CustomKeys.ClassOfServiceName(SwitchType.Unknown), My.Resources.Images.CoS_32, RibbonToolSize.Large, Nothing, "StaySelected", False)
+        helper.AddStateButtonTool(CustomKeys.ShowClassOfRestriction, CustomKeys.ClassOfRestrictionName(SwitchType.Unknown), My.Resources.Images.LCC_32, RibbonToolSize.Large, Nothing, "StaySelected", False)
         helper.FinishNewGroup(CustomKeys.ClassOfServiceGroup, "Class of Service", False)
 
         'add following commands only to FormDisplayOption <> 1 
@@ -263,7 +263,7 @@ Public Class Frm_SwitchMain
 
         ' m_portPopMenu is Shared and reassigned each time settings are built, so it refers to the
         ' menu of the most recently built form.
-        m_portPopMenu = helper.AddPopupMenuTool(CustomKeys.PortShowView, CustomKeys.PortName(SwitchType.None), My.Resources.Images.Ports_32, RibbonToolSize.Large, Nothing, DropDownArrowStyle.SegmentedStateButton)
+        m_portPopMenu = helper.AddPopupMenuTool(CustomKeys.PortShowView, CustomKeys.PortName(SwitchType.Unknown), My.Resources.Images.Ports_32, RibbonToolSize.Large, Nothing, DropDownArrowStyle.SegmentedStateButton)
 
 
         ' "Ports" is a literal key that UpdateToolbarBySwitchType also uses.
@@ -366,7 +366,7 @@ Public Class Frm_SwitchMain
         ' Sync Now uses the same key in the Avaya, Cisco, AS5300 and CALTETIX groups, and all of them
         ' go to DoSyncNowAction.
         settings.AddButtonTool(CustomKeys.SyncNowAction, "Sync Now", My.Resources.Images.Go_24, RibbonToolSize.Large, False, Nothing, False, True, -1)
-        BuildSwitchGroupForRibbon_AddTool_ViewSwitchReports(settings, SwitchType.Cisco)
+        BuildSwitchGroupForRibbon_AddTool_ViewSwitchReports(settings, SwitchType.Unified_Communications_Manager)
 
         settings.FinishNewGroup(groupName, groupName, False)
     End Sub
@@ -584,9 +584,9 @@ Public Class Frm_SwitchMain
     ''' groups depend on that preference.
     ''' </summary>
     Private Sub SwitchColumnChanged(sender As Object, e As System.Data.DataColumnChangeEventArgs)
-        If e.Column.ColumnName = Schema.Switch.Fields._4.ToString Then '"Switch_Type"
+        If e.Column.ColumnName = Schema.Switch.Fields.Switch_Type.ToString Then '"Switch_Type"
             SwitchColumnChanged_SwitchType(sender, e)
-        ElseIf e.Column.ColumnName = Schema.Switch.Fields._18.ToString Then
+        ElseIf e.Column.ColumnName = Schema.Switch.Fields.Standard_Set_Preference.ToString Then
             UpdateToolbarBySwitchType(m_switchType)
         End If
     End Sub
@@ -603,12 +603,12 @@ Public Class Frm_SwitchMain
     Private Sub SetSwitchType(newValue As Object)
         Try
             If newValue Is Nothing OrElse newValue Is DBNull.Value Then
-                m_switchType = SwitchType.None
+                m_switchType = SwitchType.Unknown
             Else
                 m_switchType = CType(CByte(newValue), SwitchType)
             End If
         Catch ex As Exception
-            m_switchType = SwitchType.None
+            m_switchType = SwitchType.Unknown
         End Try
     End Sub
 
@@ -646,41 +646,41 @@ Public Class Frm_SwitchMain
         Select Case typeOfSwitch
             Case SwitchType.EWSD
                 ' These group and tool keys must name tools created in GetSettings.
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfServiceName_EWSD
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfRestrictionName_EWSD
 
-                connectionTool = m_Toolbar.SettingsToolHelper.Item("Ports").Tools.Item(CustomKeys.PortShowView)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group("Ports").Tools.Item(CustomKeys.PortShowView)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchPortName_EWSD
 
             Case SwitchType.CS2100, SwitchType.CS2001
                 showCS2100Group = True
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfServiceName
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfRestrictionName
 
-                connectionTool = m_Toolbar.SettingsToolHelper.Item("Ports").Tools.Item(CustomKeys.PortShowView)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group("Ports").Tools.Item(CustomKeys.PortShowView)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchPortName_CS2100
 
-            Case SwitchType.CS1000
+            Case SwitchType.CS1000_M1
                 showCS1000Group = True
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfServiceName
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfRestrictionGUID_CS1000
 
-                connectionTool = m_Toolbar.SettingsToolHelper.Item("Ports").Tools.Item(CustomKeys.PortShowView)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group("Ports").Tools.Item(CustomKeys.PortShowView)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchPortName_CS1000
 
             Case SwitchType.Avaya
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfServiceName_Avaya
-                connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfRestrictionName_Avaya
 
-                connectionTool = m_Toolbar.SettingsToolHelper.Item("Ports").Tools.Item(CustomKeys.PortShowView)
+                connectionTool = m_Toolbar.SettingsToolHelper.Group("Ports").Tools.Item(CustomKeys.PortShowView)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchPortName
 
                 dataSyncCaption = "Legacy Data Sync"
@@ -702,24 +702,24 @@ Public Class Frm_SwitchMain
 
             ' Cisco, AS5300 and CALTETIX have no configured sets group, and their captions are left as
             ' they were.
-            Case SwitchType.Cisco
+            Case SwitchType.Unified_Communications_Manager
                 showConfiguredSetGroup = False
 
             Case SwitchType.AS5300
                 showConfiguredSetGroup = False
 
-            Case SwitchType.CALTETIX
+            Case SwitchType.CALTETIX_3C
                 showConfiguredSetGroup = False
 
 
             Case Else
                 If showLegacySettings Then
-                    connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
+                    connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
                     connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfServiceName
-                    connectionTool = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
+                    connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfRestriction)
                     connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfRestrictionName
 
-                    connectionTool = m_Toolbar.SettingsToolHelper.Item("Ports").Tools.Item(CustomKeys.PortShowView)
+                    connectionTool = m_Toolbar.SettingsToolHelper.Group("Ports").Tools.Item(CustomKeys.PortShowView)
                     connectionTool.CustomizedCaption = My.Resources.Messages.SwitchPortName
                 End If
         End Select
@@ -730,8 +730,8 @@ Public Class Frm_SwitchMain
         m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.EWSDGroupName, typeOfSwitch = SwitchType.EWSD)
         m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.HiPathGroupName, typeOfSwitch = SwitchType.HiPath)
         m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.AS5300GroupName, typeOfSwitch = SwitchType.AS5300)
-        m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.CiscoGroupName, typeOfSwitch = SwitchType.Cisco)
-        m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.CALTETIXGroupName, typeOfSwitch = SwitchType.CALTETIX)
+        m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.CiscoGroupName, typeOfSwitch = SwitchType.Unified_Communications_Manager)
+        m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.CALTETIXGroupName, typeOfSwitch = SwitchType.CALTETIX_3C)
 
         m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.ReportsGroupName, showReportMenu)
         m_Toolbar.SettingsToolHelper.SetGroupVisibility(CustomKeys.AvayaGroupName, showAvayaData)
@@ -740,7 +740,7 @@ Public Class Frm_SwitchMain
 
         ' The data sync tool sits in the reports group, so its caption is set even when that group
         ' is hidden.
-        Dim dataSyncTool As ToolBase = m_Toolbar.SettingsToolHelper.Item(CustomKeys.ReportsGroupName).Tools.Item(CustomKeys.DataSync)
+        Dim dataSyncTool As ToolBase = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ReportsGroupName).Tools.Item(CustomKeys.DataSync)
         dataSyncTool.CustomizedCaption = dataSyncCaption
     End Sub
 
@@ -1056,15 +1056,15 @@ Public Class Frm_SwitchMain
     ''' </summary>
     Private Shared Function ShowNewSyncOption(typeOfSwitch As SwitchType) As Boolean
         Select Case typeOfSwitch
-            Case SwitchType.None : Return False
+            Case SwitchType.Unknown : Return False
 
             Case SwitchType.Avaya : Return False
             Case SwitchType.HiPath : Return False
             Case SwitchType.EWSD : Return False
 
             Case SwitchType.AS5300
-            Case SwitchType.Cisco
-            Case SwitchType.CALTETIX
+            Case SwitchType.Unified_Communications_Manager
+            Case SwitchType.CALTETIX_3C
 
             Case Else : Return False
         End Select
@@ -1240,7 +1240,7 @@ Public Class Frm_SwitchMain
         If connectionGuid = Guid.Empty Then
             DisplayMessage.Show("Please select a connection to connect to.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-            switchTypeValue = DataSetInModel.Tables(Schema.Switch.TblName).Rows(0).Item(Schema.Switch.Fields._0.ToString)
+            switchTypeValue = DataSetInModel.Tables(Schema.Switch.TblName).Rows(0).Item(Schema.Switch.Fields.GUID.ToString)
 
             If switchTypeValue Is Nothing Then
                 switchGuid = Nothing
@@ -1251,7 +1251,7 @@ Public Class Frm_SwitchMain
             If HasSMAPermission(switchGuid) Then
                 If SwitchIsRegistred(connectionGuid) Then
                     'OpenSMA
-                    Dim switchSerialNo As String = AMC.CurrentFieldValue(Schema.Switch.Fields._1.ToString, True, False, False).ToString
+                    Dim switchSerialNo As String = AMC.CurrentFieldValue(Schema.Switch.Fields.Switch_Name.ToString, True, False, False).ToString
                     Dim smaForm As FrmSMAMain
 
                     smaForm = New FrmSMAMain(connectionGuid, Me.DetailRecordGUID, m_switchType, switchSerialNo)
@@ -1355,7 +1355,7 @@ Public Class Frm_SwitchMain
             End If
         Else
         End If
-        m_frmSwitchCOR.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchClassOfRestriction.Fields._2.ToString).Header.Caption = CustomKeys.ClassOfRestrictionName(m_switchType)
+        m_frmSwitchCOR.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString).Header.Caption = CustomKeys.ClassOfRestrictionName(m_switchType)
         ShowSubForm(m_frmSwitchCOR)
     End Sub
 
@@ -1384,8 +1384,8 @@ Public Class Frm_SwitchMain
             End If
             ' Captions are reapplied on every open because the switch type, and with it the class
             ' names, can change while the view exists.
-            m_frmLineClassCode.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchLineClassCode.Fields._3.ToString).Header.Caption = CustomKeys.ClassOfServiceName(m_switchType)
-            m_frmLineClassCode.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchLineClassCode.Fields._4.ToString).Header.Caption = CustomKeys.ClassOfRestrictionName(m_switchType)
+            m_frmLineClassCode.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchLineClassCode.Fields.ClassOfServiceGUID.ToString).Header.Caption = CustomKeys.ClassOfServiceName(m_switchType)
+            m_frmLineClassCode.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchLineClassCode.Fields.ClassOfRestrictionGUID.ToString).Header.Caption = CustomKeys.ClassOfRestrictionName(m_switchType)
             m_frmLineClassCode.TreeController.m_ultraGridControl.DisplayLayout.Override.SelectTypeRow = Infragistics.Win.UltraWinGrid.SelectType.Default
             ShowSubForm(m_frmLineClassCode)
         End If
@@ -1411,7 +1411,7 @@ Public Class Frm_SwitchMain
     ''' </summary>
     Private Shared Function GetSwitchReportList(typeOfSwitch As SwitchType) As List(Of String)
         Dim returnList As New List(Of String)
-        For Each switchReportName As SwitchReports.SwitchReportNames In [Enum].GetValues(GetType(SwitchReports.SwitchReportNames))
+        For Each switchReportName As Unique.CAIRS.Common.SwitchReports.SwitchReportNames In [Enum].GetValues(GetType(Unique.CAIRS.Common.SwitchReports.SwitchReportNames))
             If switchReportName.ToString.Contains(typeOfSwitch.ToString) Then
                 returnList.Add(switchReportName.ToString)
             End If
@@ -1471,8 +1471,8 @@ Public Class Frm_SwitchMain
     ''' </summary>
     Private Function ShowTheSwitchReport_GetActionKey(reportName As String) As String
         Select Case reportName
-            Case CustomKeys.SwitchReportPrefix & SwitchReports.SwitchReportNames.Cisco_Sync.ToString : Return "CiscoSync.LIST"
-            Case CustomKeys.SwitchReportPrefix & SwitchReports.SwitchReportNames.Cisco_Sync_Filtered.ToString : Return "CiscoSync.LIST.Unfiltered"
+            Case CustomKeys.SwitchReportPrefix & Unique.CAIRS.Common.SwitchReports.SwitchReportNames.Cisco_Sync.ToString : Return "CiscoSync.LIST"
+            Case CustomKeys.SwitchReportPrefix & Unique.CAIRS.Common.SwitchReports.SwitchReportNames.Cisco_Sync_Filtered.ToString : Return "CiscoSync.LIST.Unfiltered"
             Case Else : Return "SwitchReports.UPDATE.GET_REPORT_DATASET"
         End Select
     End Function
@@ -1558,7 +1558,7 @@ Public Class Frm_SwitchMain
     Public Sub LoadHuntGroupMenu(ByRef dsHuntGroupList As System.Data.DataSet)
 
         LoadPopupMenuWithChildren(CustomKeys.ShowHuntGroups, "HuntGroup.LIST", Me.DetailRecordGUID, _
-                                      Schema.SwitchHuntGroup.Fields._3.ToString, CustomKeys.AllHuntGroups, dsHuntGroupList)
+                                      Schema.SwitchHuntGroup.Fields.Hunt_Group_Name.ToString, CustomKeys.AllHuntGroups, dsHuntGroupList)
     End Sub
 
     Private Sub ShowHuntGroup()
@@ -1662,7 +1662,7 @@ Public Class Frm_SwitchMain
             setManagementNewForm = New FrmSetManagementNew(AddressOf ReloadSpeedDialGroupList, _
                                                             New ActionSetBase(New Actions.SpeedDialGroupManagement), _
                                                              m_frmDetails.GuidFieldValue, m_switchType, _
-                                                            Schema.SetManagementDerived.ConfigurationType.SpeedDial, False)
+                                                            Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup, False)
 
             setManagementNewForm.ShowForm(Guid.Empty)
 
@@ -1737,7 +1737,7 @@ Public Class Frm_SwitchMain
     End Sub
     Public Sub LoadCallPickUpGroupMenu(ByRef dsCallPickUpGroupList As System.Data.DataSet)
         LoadPopupMenuWithChildren(CustomKeys.ShowCallPickUpGroups, "CallPickUpGroup.LIST", Me.DetailRecordGUID, _
-                                  Schema.CallPickUpGroup.Fields._2.ToString, CustomKeys.AllCallPickUpGroups, dsCallPickUpGroupList)
+                                  Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString, CustomKeys.AllCallPickUpGroups, dsCallPickUpGroupList)
     End Sub
 
 #End Region
@@ -1749,7 +1749,7 @@ Public Class Frm_SwitchMain
     End Sub
     Public Sub LoadIntercomGroupMenu(ByRef dsIntercomGroupList As System.Data.DataSet)
         LoadPopupMenuWithChildren(CustomKeys.ShowIntercomGroups, "IntercomGroup.LIST", Me.DetailRecordGUID, _
-                                 Schema.IntercomGroup.Fields._2.ToString, CustomKeys.AllIntercomGroups, dsIntercomGroupList)
+                                 Schema.IntercomGroup.Fields.Intercom_Name.ToString, CustomKeys.AllIntercomGroups, dsIntercomGroupList)
     End Sub
 
 #End Region
@@ -1995,7 +1995,7 @@ Public Class Frm_SwitchMain
     Public Function GetStandardSetPreference() As StandardSetPreference
         Dim retVal As StandardSetPreference
 
-        Dim oValue As Object = AMC.CurrentFieldValue(Schema.Switch.Fields._18.ToString, True, False, False)
+        Dim oValue As Object = AMC.CurrentFieldValue(Schema.Switch.Fields.Standard_Set_Preference.ToString, True, False, False)
         If oValue Is Nothing OrElse IsDBNull(oValue) Then
             retVal = StandardSetPreference.None
         Else
@@ -2146,9 +2146,9 @@ Public Class Frm_SwitchMain
         If Not SaveStandardDataForm(m_frmDevicePool) Then Return False
 
         'SwitchType should not be allowed to be changed once set.
-        Displays.GetDataColumnFromUltraGrid(Me.m_frmDetails.amcDetails.TheGrid, Schema.Switch.Fields._4.ToString).ReadOnly = True
+        Displays.GetDataColumnFromUltraGrid(Me.m_frmDetails.amcDetails.TheGrid, Schema.Switch.Fields.Switch_Type.ToString).ReadOnly = True
         ' Locked together with the switch type once the record has been saved.
-        Displays.GetDataColumnFromUltraGrid(Me.m_frmDetails.amcDetails.TheGrid, Schema.Switch.Fields._3.ToString).ReadOnly = True
+        Displays.GetDataColumnFromUltraGrid(Me.m_frmDetails.amcDetails.TheGrid, Schema.Switch.Fields.Manufacturer.ToString).ReadOnly = True
 
         If Not SaveStandardDataForm(m_frmSites) Then Return False
         If Not SaveStandardDataForm(m_frmFeatKeyMap) Then Return False
@@ -2233,7 +2233,7 @@ Public Class Frm_SwitchMain
     ''' is saved.
     ''' </summary>
     Private Sub m_Frm_SwitchConnectionList_GridAfterCellUpdate(sender As Object, e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles m_frmConnectionDetail.GridAfterCellUpdate
-        If e.Cell.Column.Key = Schema.Switch.Fields._4.ToString Then
+        If e.Cell.Column.Key = Schema.Switch.Fields.Switch_Type.ToString Then
             Dim switchTypeValue As Object = e.Cell.Value
 
             HiPathSetContextTabVisible(switchTypeValue)
@@ -2242,7 +2242,7 @@ Public Class Frm_SwitchMain
     End Sub
 
     Private Sub HiPathSetContextTabVisible()
-        HiPathSetContextTabVisible(AMC.CurrentFieldValue(Schema.Switch.Fields._4.ToString, True, False, False))
+        HiPathSetContextTabVisible(AMC.CurrentFieldValue(Schema.Switch.Fields.Switch_Type.ToString, True, False, False))
     End Sub
 
     ''' <summary>

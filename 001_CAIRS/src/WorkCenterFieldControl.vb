@@ -241,7 +241,7 @@ Public Class WorkCenterFieldControl
         e.Layout.Bands(0).Columns(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.IsRequired.ToString).Hidden = True
         e.Layout.Bands(0).Columns(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.DataType.ToString).Hidden = True
         e.Layout.Bands(0).Columns(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.IsFromMasterAccount.ToString).Hidden = True
-        e.Layout.Bands(0).Columns(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.ValueKEY.ToString).Hidden = True
+        e.Layout.Bands(0).Columns(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.Value.ToString).Hidden = True
         e.Layout.Bands(0).Columns(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.IsOptional.ToString).Hidden = True
         ' Each cell change commits at once, which fires AfterRowUpdate and so the host's
         ' CellChange event.
@@ -266,10 +266,10 @@ Public Class WorkCenterFieldControl
 
         If e.Row.Cells(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.DataType.ToString).Text = "Component" Then
             SetUpComponents(e)
-            e.Row.Cells(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.ValueKEY.ToString).Activation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
+            e.Row.Cells(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.Value.ToString).Activation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
         ElseIf e.Row.Cells(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.DataType.ToString).Text = "Custom Fields" Then
             SetUpCustomFields(e)
-            e.Row.Cells(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.ValueKEY.ToString).Activation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
+            e.Row.Cells(Unique.CAIRS.Common.Schema.View.WorkOrderDataField.Fields.Value.ToString).Activation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
         End If
 
     End Sub
@@ -380,16 +380,16 @@ Public Class WorkCenterFieldControl
             End If
             Select Case fieldType
                 Case Unique.CAIRS.Common.Schema.WorkFlowCustomField.Type.DropDown
-                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.ValueKEY.ToString).Editor = GetVLEditor(fldNameCell, vlKey)
-                Case Unique.CAIRS.Common.Schema.WorkFlowCustomField.Type.DateTime
-                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.ValueKEY.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Date
-                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.ValueKEY.ToString).Editor = GetDateTimeEditor(fldNameCell)
+                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.Value.ToString).Editor = GetVLEditor(fldNameCell, vlKey)
+                Case Unique.CAIRS.Common.Schema.WorkFlowCustomField.Type.EntryDate
+                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.Value.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Date
+                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.Value.ToString).Editor = GetDateTimeEditor(fldNameCell)
                 Case Unique.CAIRS.Common.Schema.WorkFlowCustomField.Type.Text
-                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.ValueKEY.ToString).Editor = GetTextEditor(fldNameCell)
+                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.Value.ToString).Editor = GetTextEditor(fldNameCell)
                 Case Unique.CAIRS.Common.Schema.WorkFlowCustomField.Type.YesNo
-                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.ValueKEY.ToString).Editor = GetCheckBoxEditor()
+                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.Value.ToString).Editor = GetCheckBoxEditor()
                 Case Else
-                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.ValueKEY.ToString).Editor = GetTextEditor(fldNameCell)
+                    e.Row.Cells(Unique.CAIRS.Common.Schema.WorkOrderField.Fields.Value.ToString).Editor = GetTextEditor(fldNameCell)
             End Select
         Next
     End Sub

@@ -230,7 +230,7 @@ Public Class clsPhysicalButtons
             Dim nBType As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.Button_Type, False)))
             ' Name, size, location and GUID are cast directly, so a DBNull in any of them throws
             ' and stops loading.
-            Dim strName As String = CStr(dtRow(stb.Fn(SetTypeButton.Fields.Name, False)))
+            Dim strName As String = CStr(dtRow(stb.Fn(SetTypeButton.Fields.Physical_Button_Number, False)))
             Dim nWidth As Int32 = CInt(dtRow(stb.Fn(SetTypeButton.Fields.Width, False)))
             Dim nHeight As Int32 = CInt(dtRow(stb.Fn(SetTypeButton.Fields.Height, False)))
             Dim nForeColor As Int32 = IsItDBNull.GetInteger(dtRow(stb.Fn(SetTypeButton.Fields.Text_Color, False)))
@@ -239,7 +239,7 @@ Public Class clsPhysicalButtons
             If nTextAlign = 0 Then
                 nTextAlign = 32
             End If
-            Dim newLocation As New Point(CInt(dtRow(stb.Fn(SetTypeButton.Fields.LocationX, False))), CInt(dtRow(stb.Fn(SetTypeButton.Fields.LocationY, False))))
+            Dim newLocation As New Point(CInt(dtRow(stb.Fn(SetTypeButton.Fields.LeftPosition, False))), CInt(dtRow(stb.Fn(SetTypeButton.Fields.TopPosition, False))))
             Dim buttonGUID As Guid = CType(dtRow(stb.Fn(SetTypeButton.Fields.GUID, False)), Guid)
             Dim newButton As New ctlButton(strName, nBType, nWidth, nHeight, nTextAlign, nForeColor, newLocation, m_PictureBox, AddressOf DeleteButton, buttonGUID)
             newButton.CanResize = True
@@ -308,12 +308,12 @@ Public Class clsPhysicalButtons
         dr(stb.Fn(SetTypeButton.Fields.Height, False)) = p_button.Height
         dr(stb.Fn(SetTypeButton.Fields.Text_Alignment, False)) = p_button.TextAlign
         dr(stb.Fn(SetTypeButton.Fields.Text_Color, False)) = ColorTranslator.ToWin32(p_button.ForeColor)
-        dr(stb.Fn(SetTypeButton.Fields.Name, False)) = p_button.Name
+        dr(stb.Fn(SetTypeButton.Fields.Physical_Button_Number, False)) = p_button.Name
         dr(stb.Fn(SetTypeButton.Fields.Button_Type, False)) = p_button.Type
-        dr(stb.Fn(SetTypeButton.Fields.LocationY, False)) = p.Y
-        dr(stb.Fn(SetTypeButton.Fields.LocationX, False)) = p.X
+        dr(stb.Fn(SetTypeButton.Fields.TopPosition, False)) = p.Y
+        dr(stb.Fn(SetTypeButton.Fields.LeftPosition, False)) = p.X
         ' Ties the row to the set being edited, so it is saved under that set.
-        dr(stb.Fn(SetTypeButton.Fields.SetGUID, False)) = m_SetGUID
+        dr(stb.Fn(SetTypeButton.Fields.SetTypeGUID, False)) = m_SetGUID
         dr(stb.Fn(SetTypeButton.Fields.GUID, False)) = p_button.ButtonGuid
         Me.dt_Buttons.Rows.Add(dr)
 
@@ -345,7 +345,7 @@ Public Class clsPhysicalButtons
                     ' never written.
                     If CType(dtRow, DataRow).RowState <> DataRowState.Deleted Then
                         nType = CInt(CType(dtRow, DataRow)(stbNew.Fn(SetTypeButton.Fields.Button_Type, False)))
-                        nName = CInt(CType(dtRow, DataRow)(stbNew.Fn(SetTypeButton.Fields.Name, False)))
+                        nName = CInt(CType(dtRow, DataRow)(stbNew.Fn(SetTypeButton.Fields.Physical_Button_Number, False)))
                     End If
                     'Update properties in the datatable
                     'Match Name & Type to Cntrl
@@ -356,9 +356,9 @@ Public Class clsPhysicalButtons
                         dtRow(stbNew.Fn(SetTypeButton.Fields.Height, False)) = cntrl.Height
                         dtRow(stbNew.Fn(SetTypeButton.Fields.Text_Alignment, False)) = cntrl.TextAlign
                         dtRow(stbNew.Fn(SetTypeButton.Fields.Text_Color, False)) = ColorTranslator.ToWin32(cntrl.ForeColor)
-                        dtRow(stbNew.Fn(SetTypeButton.Fields.LocationY, False)) = bLoc.Y
-                        dtRow(stbNew.Fn(SetTypeButton.Fields.LocationX, False)) = bLoc.X
-                        dtRow(stbNew.Fn(SetTypeButton.Fields.SetGUID, False)) = m_SetGUID
+                        dtRow(stbNew.Fn(SetTypeButton.Fields.TopPosition, False)) = bLoc.Y
+                        dtRow(stbNew.Fn(SetTypeButton.Fields.LeftPosition, False)) = bLoc.X
+                        dtRow(stbNew.Fn(SetTypeButton.Fields.SetTypeGUID, False)) = m_SetGUID
                         ' A DBNull GUID also gives an empty string here, so rows without an
                         ' identity get a new one.
                         If dtRow(stbNew.Fn(SetTypeButton.Fields.GUID, False)).ToString.Length = 0 Then
@@ -459,14 +459,14 @@ Public Class clsPhysicalButtons
         Dim oldNameToGuid As New Dictionary(Of Guid, String)  'make a copy to make sure we can rename the correct button (increments should happen all the same)
         For Each dtRow As DataRow In Me.dt_Buttons.Rows
             If CType(dtRow, DataRow).RowState <> DataRowState.Deleted Then
-                Dim nName As Integer = dtRow(SetTypeButton.Fields.Name.ToString)
+                Dim nName As Integer = dtRow(SetTypeButton.Fields.Physical_Button_Number.ToString)
                 Dim nType As Integer = dtRow(SetTypeButton.Fields.Button_Type)
                 Dim btnGuid As Guid = dtRow(SetTypeButton.Fields.GUID)
                 ' Closes the gap left by a removed number so names stay 1..n per type, which
                 ' GetButtonNumber relies on. Removing "2" from 1..4 renames 3 to 2 and 4 to 3.
                 If nName > intBtnName AndAlso nType = p_btnType Then
                     Dim strname As String = nName - 1
-                    dtRow(SetTypeButton.Fields.Name.ToString) = strname
+                    dtRow(SetTypeButton.Fields.Physical_Button_Number.ToString) = strname
                     oldNameToGuid.Add(btnGuid, strname)
                 End If
             End If

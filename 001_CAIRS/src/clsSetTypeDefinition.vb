@@ -112,11 +112,11 @@ Public Class clsSetTypeDefinition
             ' An existing image row is overwritten with the BMP bytes. Otherwise a new row keyed
             ' by m_SetTypeGUID is added.
             If dsImage.Tables("SetTypeImage").Rows.Count > 0 Then
-                dsImage.Tables("SetTypeImage").Rows(0)(Schema.SetTypeImage.Fields.SetTypeImage.ToString) = imgData
+                dsImage.Tables("SetTypeImage").Rows(0)(Schema.SetTypeImage.Fields.Set_Image.ToString) = imgData
             Else
                 Dim dr As DataRow = dsImage.Tables("SetTypeImage").NewRow
-                dr(Schema.SetTypeImage.Fields.GUID.ToString) = m_SetTypeGUID
-                dr(Schema.SetTypeImage.Fields.SetTypeImage.ToString) = imgData
+                dr(Schema.SetTypeImage.Fields.SetTypeGUID.ToString) = m_SetTypeGUID
+                dr(Schema.SetTypeImage.Fields.Set_Image.ToString) = imgData
                 dsImage.Tables("SetTypeImage").Rows.Add(dr)
             End If
             Return True
@@ -196,7 +196,7 @@ Public Class clsSetTypeDefinition
             Dim stream As New IO.MemoryStream
             Dim writer As New IO.BinaryWriter(stream)
             ' An existing set type is expected to have an image row. With none, Rows(0) throws.
-            Dim data() As Byte = ds.Tables(defImage.TableName).Rows(0)(defImage.Fn(Schema.SetTypeImage.Fields.SetTypeImage))
+            Dim data() As Byte = ds.Tables(defImage.TableName).Rows(0)(defImage.Fn(Schema.SetTypeImage.Fields.Set_Image))
             writer.Write(data, 0, data.Length)
 
             ' The stream stays open because Image.FromStream needs its stream for the lifetime of

@@ -35,7 +35,7 @@ Public Class clsWorkCenter
         Set(value As WorkOrderMain.CurrentStatus)
             m_WorkCenterStatus = value
             ' deactivate the workcenter once it has begun
-            If m_WorkCenterStatus = WorkOrderMain.CurrentStatus.Actions Then
+            If m_WorkCenterStatus = WorkOrderMain.CurrentStatus.Started Then
                 Me.IsActive = False
             End If
 

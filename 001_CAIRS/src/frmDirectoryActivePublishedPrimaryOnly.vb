@@ -182,7 +182,7 @@ Public Class frmDirectoryActivePublishedPrimaryOnly
         Public Function ShowAddNewForm(ByVal p_CallBack As FrmGenericEditMain.CallBack) As Boolean
             Dim newSet As New FrmSetManagementNew(p_CallBack, _
                                                   New Unique.CAIRS.Common.ActionSetBase(New Unique.CAIRS.Common.Actions.ConfiguredSetDevice), _
-                                                  Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.Default)
+                                                  Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.ConfiguredSet)
             newSet.WorkOrderInfo = m_WorkOrderInfoObject
             newSet.WorkOrderNumber = m_WorkOrderNumber
             newSet.WorkOrderGUID = m_WorkOrderGUID
@@ -349,29 +349,29 @@ Public Class frmDirectoryActivePublishedPrimaryOnly
         Dim actionSecurityGroup As New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New Unique.CAIRS.Common.Actions.SetManagement)
 
         ' 'Standard CAIRS Actions on new forms
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.DirectoryOfficial, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.DirectoryUnofficial, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.DirectoryOfficial, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.DirectoryUnofficial, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.SetButtonFeaturesDetailed, "Standard Actions")
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SetTemplate, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.Edit, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SetTemplate, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.UpdateKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.DirectoryNumberLookup, "Standard Actions")
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.NumberPlan, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.NumberPlan, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.NumberPlanListing, "Standard Actions")
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.PortAvailableBySwitchAndSite, "Standard Actions")
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.PortGroup, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.PortGroup, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.PortDetail, "Standard Actions")
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeaturesDetailed, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeaturesByPackageDetailed, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.FeaturePackages, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCode, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCodeCustomField, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCodeCustomFldList, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeaturesDetailed, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeaturesByPackageDetailed, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.FeaturePackages, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCode, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCodeCustomField, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.SwitchFeatureCodeCustomFldList, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.SetDevice, "Standard Actions")
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.FeatureKeyMap, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.FeatureKeyMap, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.Site, "Standard Actions")
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.Building, "Standard Actions")
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.Connectivity, "Standard Actions")
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.SwitchRequest, "Standard Actions")
-        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.Switch, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Form)
+        actionSecurityGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.Switch, "Standard Actions", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.SetMainScriptHistory, "Standard Actions")
         actionSecurityGroup.AddActionClass(New Unique.CAIRS.Common.Actions.SetNotes, "Standard Actions")
 
@@ -385,7 +385,7 @@ Public Class frmDirectoryActivePublishedPrimaryOnly
             ms.HashTable.Add("Category", "Switch")
             WinController.TransferControl(ms)
             Dim ds As DataSet = CType(ms.HashTable("DataSet"), DataSet)
-            Return CType(ds.Tables(0).Rows(0).Item(CType(Unique.CAIRS.Common.Schema.SystemSettings.Fields.SettingValue, System.Enum).ToString), _
+            Return CType(ds.Tables(0).Rows(0).Item(CType(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Value, System.Enum).ToString), _
                          Boolean)
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")

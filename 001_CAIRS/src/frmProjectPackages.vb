@@ -902,7 +902,7 @@ Public Class FrmProjectPackages
             ' A cell that is not a valid byte falls back to Add for the action and GeneralTask for
             ' the type.
             Dim packageAction As Common.Schema.ConfigurationPackage.PackageAction = CType(ConvHelper.TryByte(e.Row.Cells(PKG_ACTN_BYTE).Value, CByte(Common.Schema.ConfigurationPackage.PackageAction.Add)), Common.Schema.ConfigurationPackage.PackageAction)
-            Dim packageType As Common.Schema.ConfigurationPackage.PackageType = CType(ConvHelper.TryByte(e.Row.Cells(PKG_TYPE_CD).Value, CByte(Common.Schema.ConfigurationPackage.PackageType.GeneralTask)), Common.Schema.ConfigurationPackage.PackageType)
+            Dim packageType As Common.Schema.ConfigurationPackage.PackageType = CType(ConvHelper.TryByte(e.Row.Cells(PKG_TYPE_CD).Value, CByte(Common.Schema.ConfigurationPackage.PackageType.General_Task)), Common.Schema.ConfigurationPackage.PackageType)
 
             Dim currentRowManager As CAIRS.ControlUtilities.GridTreeController.UniqueRowManager = Me.m_treePackages.RowManagerForGridRow(e.Row)
 
@@ -966,9 +966,9 @@ Public Class FrmProjectPackages
                         DoubleClickPackage_SetDevice(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
                     Case Common.Schema.ConfigurationPackage.PackageType.AuthCode
                         DoubleClickPackage_AuthCode(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
-                    Case Common.Schema.ConfigurationPackage.PackageType.CellPhone
+                    Case Common.Schema.ConfigurationPackage.PackageType.Cell_Phone
                         DoubleClickPackage_CellPhone(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
-                    Case Common.Schema.ConfigurationPackage.PackageType.GeneralTask
+                    Case Common.Schema.ConfigurationPackage.PackageType.General_Task
                         DoubleClickPackage_GeneralTask(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
 
                     Case Else

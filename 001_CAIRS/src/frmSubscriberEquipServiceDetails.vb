@@ -143,8 +143,8 @@ Public Class frmSubscriberEquipServiceDetails
     Protected Overrides Function SaveDetails_ValidateCustomData() As Boolean
         ' Only the first row is checked. A null username skips the check; otherwise it needs at
         ' least m_minUserNameLength characters, so with the default of 6, "abc12" is rejected.
-        If amcDetails.DisplayTable.Rows(0).Item(SubscriberBillingAccountView.Fields.UserName.ToString) IsNot DBNull.Value Then
-            If Len(amcDetails.DisplayTable.Rows(0).Item(SubscriberBillingAccountView.Fields.UserName.ToString)) < m_minUserNameLength Then
+        If amcDetails.DisplayTable.Rows(0).Item(SubscriberBillingAccountView.Fields.User_Name.ToString) IsNot DBNull.Value Then
+            If Len(amcDetails.DisplayTable.Rows(0).Item(SubscriberBillingAccountView.Fields.User_Name.ToString)) < m_minUserNameLength Then
                 DisplayMessage.ShowMessage("The username does not meet this system's minimum length of " & m_minUserNameLength & " characters", , "Username too short")
                 Return False
             End If

@@ -855,14 +855,14 @@ Public Class frm_ComponentSearch
             If CBool(dt.Rows(0)(Schema.View.SetManagementList.Fields.IsOnRoad.ToString)) = True Then
                 configType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
             Else
-                configType = SetManagementDerived.ConfigurationType.MultiLineHuntChild
+                configType = SetManagementDerived.ConfigurationType.MultiLineHuntMember
             End If
         ElseIf CBool(dt.Rows(0)(Schema.View.SetManagementList.Fields.IsOnRoad.ToString)) = True Then
             configType = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
         ElseIf CBool(dt.Rows(0)(Schema.View.SetManagementList.Fields.IsOnAuxillary.ToString)) = True Then
-            configType = SetManagementDerived.ConfigurationType.SpeedDialPrimary
+            configType = SetManagementDerived.ConfigurationType.SpeedDialGroup
         Else
-            configType = SetManagementDerived.ConfigurationType.Standard
+            configType = SetManagementDerived.ConfigurationType.ConfiguredSet
         End If
 
         ' The switch type column is read as a Byte and widened to the enum, so it must hold a
@@ -881,14 +881,14 @@ Public Class frm_ComponentSearch
         Dim frmSetDevices As FrmSetManagementNew = Nothing
 
         Select Case configType
-            Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary, SetManagementDerived.ConfigurationType.MultiLineHuntChild
+            Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary, SetManagementDerived.ConfigurationType.MultiLineHuntMember
                 frmSetDevices = New FrmSetManagementNew(Nothing, New ActionSetBase(New Unique.CAIRS.Common.Actions.MultilineHuntGroupManagment), switchGUID, setSwitchType, configType)
-            Case SetManagementDerived.ConfigurationType.SpeedDialPrimary
+            Case SetManagementDerived.ConfigurationType.SpeedDialGroup
                 frmSetDevices = New FrmSetManagementNew(Nothing, New ActionSetBase(New Unique.CAIRS.Common.Actions.SpeedDialGroupManagement), switchGUID, setSwitchType, configType)
             Case Else
                 ' Standard is passed literally here because every configType not matched above is
                 ' already Standard.
-                frmSetDevices = New FrmSetManagementNew(Nothing, New ActionSetBase(New Unique.CAIRS.Common.Actions.ConfiguredSetDevice), switchGUID, setSwitchType, SetManagementDerived.ConfigurationType.Standard)
+                frmSetDevices = New FrmSetManagementNew(Nothing, New ActionSetBase(New Unique.CAIRS.Common.Actions.ConfiguredSetDevice), switchGUID, setSwitchType, SetManagementDerived.ConfigurationType.ConfiguredSet)
 
         End Select
 

@@ -188,7 +188,7 @@ Partial Public Class frm_WorkOrderDetail
             Dim strCircuitNames As String = circuit.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Name, False)
 
             Dim segmentList As New Unique.CAIRS.Common.Schema.View.SegmentList
-            Dim strSegmentCircuitGUID As String = segmentList.Fn(Unique.CAIRS.Common.Schema.Segment.Fields.CircuitGUID, False)
+            Dim strSegmentCircuitGUID As String = segmentList.Fn(Unique.CAIRS.Common.Schema.Segment.Fields.CircuitGUID)
 
             For Each circuitRow As DataRow In Me.m_dtCircuitList.Rows
 
@@ -406,7 +406,7 @@ Partial Public Class frm_WorkOrderDetail
                         Dim dtFmtButt As DataTable = dsButton.Tables(0)
 
                         With button
-                            dtFmtButt.Columns(.Fn(.Fields.NameOrNumber)).Caption = "Btn"
+                            dtFmtButt.Columns(.Fn(.Fields.Directory_Number)).Caption = "Btn"
                             ' The flag columns get a width of 50 and the comment column 500, so
                             ' the free text gets most of the row.
                             Properties.ColumnWidth(dtFmtButt.Columns(.Fn(.Fields.Dialable))) = 50

@@ -24,7 +24,7 @@ Partial Public Class frm_WorkOrderDetail
     ''' </summary>
     Private Function GetSetNumber(ByVal dsDevice As DataSet) As String
         If dsDevice.Tables(0).TableName = "SetMain" Then
-            Dim objDLinetbl As DataTable = dsDevice.Tables(Schema.SetButton.TableKey)
+            Dim objDLinetbl As DataTable = dsDevice.Tables(Schema.SetButton.TblName)
             ' Button type 1 marks the primary line. Phones use button type 0, so that is tried
             ' only when no type 1 button exists.
             Dim objLinefilter As String = Schema.SetButton.Fields.ButtonType.ToString & " = 1"
@@ -42,7 +42,7 @@ Partial Public Class frm_WorkOrderDetail
             ' Relies on column 0 of the button row holding the button GUID. Reordering the table's
             ' columns breaks this parse.
             Dim primarylineId As Guid = New Guid(objLinearr(0).Item(0).ToString)
-            Dim objDirectoryLineTbl As DataTable = dsDevice.Tables(Schema.DirectoryLine.TableKey)
+            Dim objDirectoryLineTbl As DataTable = dsDevice.Tables(Schema.DirectoryLine.TblName)
             ' The GUID is quoted because DataTable.Select compares it as a string.
             Dim objDirFilter As String = Schema.DirectoryLine.Fields.SetButtonGUID.ToString & " = '" & primarylineId.ToString & "'"
             Dim objDirarr() As DataRow = objDirectoryLineTbl.Select(objDirFilter)

@@ -14,6 +14,10 @@ Imports System.Collections.Generic
     Private m_modelList As List(Of Object)
     ''' <summary>The key the client's search controller keeps its search group under.</summary>
     Public Const Key_SearchController_SearchGroup As String = "SearchController_SearchGroup"
+    ''' <summary>The key a list or select action returns its data set under.</summary>
+    Public Const Key_DataSet As String = "DataSet"
+    ''' <summary>The key a record's GUID is passed under.</summary>
+    Public Const Key_GUID As String = "GUID"
 
     ''' <summary>
     ''' A Shared event, raised by every constructor call, including each copy made by ShallowCopy

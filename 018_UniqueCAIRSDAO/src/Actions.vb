@@ -29,12 +29,12 @@ Public Class CALTETIXStationAuthorization
         ret.ParentGuidFieldName = displayList.ParentGUIDFieldName
         ret.SourceSchema = New Unique.CAIRS.Common.Schema.CALTETIXStationAuthorization
 
-        ret.Displays.InsertUpdate = Display.Keys.CALTETIXStationAuthorization.DisplayKey
+        ret.Displays.InsertUpdate = Display.Keys.CALTETIXStationAuthorization.InsertUpdate
         ret.Displays.ListClass = displayList
         ' The tracked primary field is stored as the enum's numeric value in text. For
         ' example, a Fields.Name value of 2 gives "2". Renumbering the Fields enum changes
         ' which field is tracked.
-        ret.TrackChangesPrimaryField = CStr(CInt(Schema.CALTETIXStationAuthorization.Fields.Name))
+        ret.TrackChangesPrimaryField = CStr(CInt(Schema.CALTETIXStationAuthorization.Fields.CALTETIX_Authorization_Account))
 
         Return ret
     End Function

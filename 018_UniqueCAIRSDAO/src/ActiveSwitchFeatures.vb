@@ -18,7 +18,7 @@ Public Class ActiveSwitchFeatures
         Dim schema As New Common.Schema.View.ActiveSwitchFeatures
         Dim settingsTmp As New DAOBaseHelper(New Common.Actions.ActiveSwitchFeatures, "ActiveSwitchFeatures")
         settingsTmp.SourceSchema = schema
-        settingsTmp.PrimarySortField = schema.fn_ModelAndVendor(False)
+        settingsTmp.PrimarySortField = schema.Fn(Common.Schema.View.ActiveSwitchFeatures.Fields.Feature_Name)
         settingsTmp.Displays.List = "ActiveSwitchFeatures.List"
         Return settingsTmp
     End Function

@@ -26,8 +26,8 @@ Public Class AuthorizationCodes
     ''' </summary>
     Private schAuthCode As New Common.Schema.AuthorizationCode
     Private fldGUID As String = schAuthCode.Fn(AuthorizationCode.Fields.GUID)
-    Private fldSent As String = schAuthCode.Fn(AuthorizationCode.Fields.AuthCodeSent)
-    Private fldWithdraw As String = schAuthCode.Fn(AuthorizationCode.Fields.AuthCodeWithDraw)
+    Private fldSent As String = schAuthCode.Fn(AuthorizationCode.Fields.Sent_To_Switch)
+    Private fldWithdraw As String = schAuthCode.Fn(AuthorizationCode.Fields.Withdraw_From_Switch)
     Private fldSwitchGUID As String = schAuthCode.Fn(AuthorizationCode.Fields.SwitchGUID)
 
     Public Sub New()
@@ -113,7 +113,7 @@ Public Class AuthorizationCodes
         Dim codeValue As String = drAdd.Item(codeField).ToString
         If codeValue = "Auto" Then
             Using autoNumberManager As New Generator
-                drAdd.Item(codeField) = autoNumberManager.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.AuthorizationCode)
+                drAdd.Item(codeField) = autoNumberManager.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.Auth_Code)
             End Using
         Else
             Dim aInd As Integer = InStr(codeValue, "a", CompareMethod.Text)

@@ -38,7 +38,7 @@ Partial Class BillExecution
 
             'Reusable Tables
             Dim tblCallRecord As New Schema.CallRecord
-            Dim tblCallRecordList As New CallRecordList
+            Dim tblCallRecordList As New View.CallRecordList
 
             Dim amgr As IDAOManager = DAOFactory.CreateGeneralDAOManager()
             Dim cb As ICommandBuilder = amgr.CreateCommandBuilder() : With cb
@@ -61,7 +61,7 @@ Partial Class BillExecution
                         If callTableViewName = Schema.CallRecord.TblName Then
                             .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                         Else
-                            .AddRawSQLText(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled))
+                            .AddRawSQLText(tblCallRecordList.Fn(View.CallRecordList.Fields.CallChargeBilled))
                         End If
                         .AddRawSQLText(")")
                     End If
@@ -85,7 +85,7 @@ Partial Class BillExecution
                         If callTableViewName = Schema.CallRecord.TblName Then
                             .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable))
                         Else
-                            .AddRawSQLText(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled))
+                            .AddRawSQLText(tblCallRecordList.Fn(View.CallRecordList.Fields.CallChargeBilled))
                         End If
                         .AddRawSQLText(")")
                     Else
@@ -98,13 +98,13 @@ Partial Class BillExecution
                     .AddRawSQLText(tblCallRecordList.ViewName)
 
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.BilledHistoryGUID), "=", histGuid)
+                    .AddSQLExpression(tblCallRecordList.Fn(View.CallRecordList.Fields.BilledHistoryGUID), "=", histGuid)
 
                     .AddRawSQLText(" AND ")
                     ' Only rows that carry a billed charge are counted.
-                    .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.CallChargeBilled), " IS NOT ", DBNull.Value)
+                    .AddSQLExpression(tblCallRecordList.Fn(View.CallRecordList.Fields.CallChargeBilled), " IS NOT ", DBNull.Value)
 
-                    callRecordFNDurb = tblCallRecordList.Fn(CallRecordList.Fields.Call_Type, True)
+                    callRecordFNDurb = tblCallRecordList.Fn(View.CallRecordList.Fields.Call_Type, True)
                 End If
 
                 'Look for Special Call Types
@@ -117,7 +117,7 @@ Partial Class BillExecution
                     If callTableViewName = Schema.CallRecord.TblName Then
                         .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), " <> ", calltype)
                     Else
-                        .AddSQLExpression(tblCallRecordList.Fn(CallRecordList.Fields.Call_Type), " <> ", calltype)
+                        .AddSQLExpression(tblCallRecordList.Fn(View.CallRecordList.Fields.Call_Type), " <> ", calltype)
                     End If
                 Next
 

@@ -465,10 +465,10 @@ Partial Class BillExecution
             End If
 
             Select Case ResolveChargeSourceBillingPolicy(dtoCharge)
-                Case EquipmentServiceType.ImportedChargeBillingPolicy.AutomaticReceiptAllowSysReconExclude
+                Case Unique.CAIRS.Common.Schema.EquipmentServiceType.ImportedChargeBillingPolicy.AutomaticReceiptAllowSysReconExclude
                     'Do not allow source billing through a simple recon
                     Return False
-                Case EquipmentServiceType.ImportedChargeBillingPolicy.AutomaticReceiptAllowSysReconIncludeAsZeroCost
+                Case Unique.CAIRS.Common.Schema.EquipmentServiceType.ImportedChargeBillingPolicy.AutomaticReceiptAllowSysReconIncludeAsZeroCost
                     'Bill once at zero cost.
                     dtoCharge.OneTimeCost = 0
             End Select

@@ -319,7 +319,7 @@ Partial Class BillExecution
                                     ' produced by ExportBillSummaryToXLSX_GetFieldList,
                                     ' character for character. A renamed alias silently drops
                                     ' to Case Else and loses the dollar style.
-                                    Case mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill), "Non-Reimbursable One-Time Charge", "Non-Reimbursable Recurring Charge", "Non-Reimbursable Call Charge", mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxVendorCredits), mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward), "Reimbursable One-Time Charge", "Reimbursable Recurring Charge", "Reimbursable Call Charge", "Mission Funded One-Time Charge", "Mission Funded Recurring Charge", "Mission Funded Call Charge", "One-Time Charge", "Recurring Charge", "Call Charge", mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Excise), mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Fee), mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Tax), PortalRunningBalance.Fields.TotalStatementBalance.ToString
+                                    Case mySchemaBilledHistory.Fn(BilledHistory.Fields.CarrierFundedCostThisBill), "Non-Reimbursable One-Time Charge", "Non-Reimbursable Recurring Charge", "Non-Reimbursable Call Charge", mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTaxVendorCredits), mySchemaBilledHistory.Fn(BilledHistory.Fields.Reimbursable_TotalBalanceForward), "Reimbursable One-Time Charge", "Reimbursable Recurring Charge", "Reimbursable Call Charge", "Mission Funded One-Time Charge", "Mission Funded Recurring Charge", "Mission Funded Call Charge", "One-Time Charge", "Recurring Charge", "Call Charge", mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Excise), mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Fee), mySchemaBilledHistory.Fn(BilledHistory.Fields.AfterTax_Other_Federal_Tax), View.PortalRunningBalance.Fields.TotalStatementBalance.ToString
                                         myRow.AddValue(myReader.GetValue(item.Value), RowValue.CellStyles.CurrencySummary)
 
                                     Case Else
@@ -407,7 +407,7 @@ Partial Class BillExecution
 
             ' This is a computed column, not a stored field. Its alias is the enum name, which
             ' is the same string the currency Select Case checks.
-            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(myFieldHelper.TotalStatementBalanceFieldDefinition(), PortalRunningBalance.Fields.TotalStatementBalance.ToString))
+            result.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.Create(myFieldHelper.TotalStatementBalanceFieldDefinition(), View.PortalRunningBalance.Fields.TotalStatementBalance.ToString))
             Return result
         End Function
 

@@ -23,7 +23,7 @@ Public Class BillingCycleHistory
     Private Shared Function Settings() As DAOBaseHelper
         m_actionClass = New Actions.BillingCycleHistory
         Dim answer As New DAOBaseHelper(m_actionClass, "Billing Cycle History")
-        answer.PrimarySortField = Fields.ProcessStartTime.ToString & " DESC"
+        answer.PrimarySortField = Fields.Requested_Start_Time.ToString & " DESC"
         answer.SourceSchema = New Common.Schema.BillingCycleHistory
         answer.Displays.InsertUpdate = "BillingCycleHistory.InsertUpdate"
         answer.Displays.ListClass = m_actionClass.DisplayList
@@ -93,9 +93,9 @@ Public Class BillingCycleHistory
             With schemaRef
                 row(.Fn(Fields.GUID)) = Guid.NewGuid
                 row(.Fn(Fields.Account_Type)) = accountType
-                row(.Fn(Fields.Start_Type)) = Common.Schema.BillingCycleHistory.StartType.Manual
-                row(.Fn(Fields.Status)) = Common.Schema.BillingCycleHistory.Status.Pending
-                row(.Fn(Fields.ProcessStartTime)) = processStartTime
+                row(.Fn(Fields.Start_Type)) = Common.Schema.BillingCycleHistory.StartType.ManualStart
+                row(.Fn(Fields.Status)) = Common.Schema.BillingCycleHistory.Status.Not_Started
+                row(.Fn(Fields.Requested_Start_Time)) = processStartTime
             End With
 
             bldDs.Tables(schemaRef.TableName).Rows.Add(row)

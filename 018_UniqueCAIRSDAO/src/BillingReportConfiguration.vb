@@ -336,7 +336,7 @@ Public Class BillingReportConfiguration
 
 		'Then, assign the new GUID to each header
 		For Each dr As System.Data.DataRow In template.Header.Table.Rows
-			Dim fvHeader As Common.Helpers.Table.Report.Config.Header.FieldValueClass = _
+			Dim fvHeader As Common.Helpers.Table.Report.Config.BillingReportHeaderRow.FieldValueClass = _
 				template.Header.GetRowValues(dr)
 
 			fvHeader.ReportConfigurationGUID = fvMain.GUID
@@ -347,7 +347,7 @@ Public Class BillingReportConfiguration
 
 		'And do the same to the body
 		For Each dr As System.Data.DataRow In template.Body.Table.Rows
-			Dim fvBody As Common.Helpers.Table.Report.Config.Body.FieldValueClass = _
+			Dim fvBody As Common.Helpers.Table.Report.Config.BillingReportBody.FieldValueClass = _
 				template.Body.GetRowValues(dr)
 
 			fvBody.ReportConfigurationGUID = fvMain.GUID

@@ -20,12 +20,12 @@ Public Class BuildingType
 
     Private Shared Function Settings() As DAOBaseHelper
         ' "Building Type" is the name this DAO is registered under.
-        Dim dbh As New CoreBase.DAOBase.DAOBaseHelper(New Actions.BuildingType(), "Building Type")
+        Dim dbh As New DAOBaseHelper(New Actions.BuildingType(), "Building Type")
 
         dbh.PrimarySortField = Schema.BuildingType.Fields.Building_Type.ToString
         dbh.SourceSchema = New Schema.BuildingType
-        dbh.Displays.InsertUpdate = Display.BuildingType.InsertUpdate
-        dbh.Displays.List = Display.BuildingType.List
+        dbh.Displays.InsertUpdate = Display.Keys.BuildingType.InsertUpdate
+        dbh.Displays.List = Display.Keys.BuildingType.List
 
         Return dbh
 

@@ -17,8 +17,8 @@ Public Class CallPickUpGroupDataSync
 
         _s = New DAOBaseHelper(New Common.Actions.CallPickUpGroupDataSync, "CallPickUpGroupDataSync")
 
-        _s.ParentGuidFieldName = Common.Schema.SwitchSyncCommonFields.SwitchGUID.ToString
-        _s.DeleteFieldName = Common.Schema.SwitchSyncCommonFields.SwitchGUID.ToString
+        _s.ParentGuidFieldName = Common.Schema.SwitchSyncCommonFields.SyncProjectGUID.ToString
+        _s.DeleteFieldName = Common.Schema.SwitchSyncCommonFields.SyncProjectGUID.ToString
 
         _s.SourceSchema = New Common.Schema.CallPickUpGroupDataSync
 
@@ -72,7 +72,7 @@ Public Class CallPickUpGroupDataSync
 
         _cmdBldr.AddRawSQLText("SELECT " & Schema.SwitchSyncProject.Fields.SwitchGUID.ToString)
         _cmdBldr.AddFromClause()
-        _cmdBldr.AddRawSQLText(Schema.SwitchSyncProject.Tablename)
+        _cmdBldr.AddRawSQLText(Schema.SwitchSyncProject.TblName)
         _cmdBldr.AddWhereClause()
         _cmdBldr.AddSQLExpression(Schema.SwitchSyncProject.Fields.SwitchSyncProjectGUID.ToString, "=", projectGuid, DbType.Guid)
 

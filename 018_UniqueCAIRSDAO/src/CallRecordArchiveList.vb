@@ -80,7 +80,7 @@ Public Class CallRecordArchiveList
         Dim schemaCallRecord As New Schema.CallRecordArchive
 
         'Retrieving the variable names of the Columns that we are going to sort, join and whare on
-        Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.StartDateTime.ToString
+        Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.Call_Date.ToString
         Dim fieldCallType As String = View.CallRecordArchiveList.Fields.Call_Type.ToString
         Dim DAO As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
         Dim SB As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(DAO)
@@ -132,7 +132,7 @@ Public Class CallRecordArchiveList
         Dim whereClause As String = CStr(p_modelState.HashTable("WhereClause"))
         Dim distinctFldName As String = CStr(p_modelState.HashTable("DistinctFldName"))
 
-        Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.StartDateTime.ToString
+        Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.Call_Date.ToString
 
         Dim strTypedName As String
         Dim strPartialSelect As String
@@ -180,7 +180,7 @@ Public Class CallRecordArchiveList
         Dim DAOCMD As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(DAO)
 
         Dim strTotalCount As String = View.CallRecordArchiveList.Fields.TotalCount.ToString
-        Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.StartDateTime.ToString
+        Dim fieldStartDateTime As String = View.CallRecordArchiveList.Fields.Call_Date.ToString
 
         Dim isParent As Boolean = CBool(p_modelState.HashTable("IsParent"))
         Dim whereClause As String = CStr(p_modelState.HashTable("WhereClause"))

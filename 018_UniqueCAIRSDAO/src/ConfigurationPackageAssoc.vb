@@ -31,7 +31,7 @@ Public Class ConfigurationPackageAssoc
         Dim accPackage As Schema.ConfigurationPackage.PackageType = CType(p_modelState.HashTable(Schema.ConfigurationPackage.Fields.Package_Type.ToString), Schema.ConfigurationPackage.PackageType)
 
         Select Case accPackage
-            Case Schema.ConfigurationPackage.PackageType.Families
+            Case Schema.ConfigurationPackage.PackageType.Set_Device
                 ' Set before the base select and stored after it, so the save uses the same
                 ' display key as the load.
                 m_settings.Displays.InsertUpdate = "ConfigurationPackageSetAssoc.InsertUpdate"

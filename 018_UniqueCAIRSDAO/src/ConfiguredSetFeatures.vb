@@ -17,7 +17,7 @@ Public Class ConfiguredSetFeatures
         s.SourceSchema = features
         s.PrimarySortField = features.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures.Fields.Directory_Number)
         s.ParentGuidFieldName = features.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetFeatures.Fields.GUID)
-        s.Displays.List = Unique.CAIRS.Common.DisplayItems.ConfiguredSetFeatures.List
+        s.Displays.List = Unique.CAIRS.Common.Display.Keys.ConfiguredSetFeatures.List
 
         Return s
 

@@ -23,8 +23,8 @@ Public Class ConfiguredSets
 
         s.PrimarySortField = cSets.Fn(Common.Schema.View.ConfiguredSets.Fields.Primary_Number)
         s.SourceSchema = cSets
-        s.Actions.ListKey = Common.Actions.ActionsGeneric.ConfiguredSets.List
-        s.Displays.List = Common.DisplayItems.ConfiguredSets.List
+        s.Actions.ListKey = Common.Actions.ConfiguredSets.List
+        s.Displays.List = Common.Display.Keys.ConfiguredSets.List
 
         Return s
 

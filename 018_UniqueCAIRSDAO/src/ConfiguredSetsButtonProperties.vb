@@ -19,7 +19,7 @@ Public Class ConfiguredSetsButtonProperties
 
         Dim buttonSchema As New Common.Schema.View.ConfiguredSetButtonProperties
         s.SourceSchema = buttonSchema
-        s.Displays.InsertUpdate = Unique.CAIRS.Common.DisplayItems.ConfiguredSetsButtonProperties.InsertUpdate
+        s.Displays.InsertUpdate = Unique.CAIRS.Common.Display.Keys.ConfiguredSetsButtonProperties.InsertUpdate
         s.PrimaryKeyName = buttonSchema.FnSetButton(Common.Schema.SetButton.Fields.SetButtonID)
         Return s
 

@@ -20,12 +20,12 @@ Public Class ConfiguredSetsDeviceProperties
         ' Billed assignments are identified by AssignmentGUID and linked through the
         ' billed-assignment set association. The set's full name serves as their primary name
         ' field.
-        s.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.AssignmentGUID.ToString
+        s.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.SetGUID.ToString
         s.BilledAssignmentAssocSchema = New Common.Schema.BilledAssignmentSetMainAssoc
-        s.BilledAssignmentPrimaryNameField = deviceProperties.FnAdditionalFields(Common.Schema.View.ConfiguredSetDeviceProperties.AdditionalFields.SetFullName)
+        s.BilledAssignmentPrimaryNameField = deviceProperties.FnPrimaryTable(Common.Schema.SetMain.Fields.Set_Name_In_Switch)
 
         s.SourceSchema = deviceProperties
-        s.Displays.InsertUpdate = Unique.CAIRS.Common.DisplayItems.ConfiguredSetsDeviceProperties.InsertUpdate
+        s.Displays.InsertUpdate = Unique.CAIRS.Common.Display.Keys.ConfiguredSetsDeviceProperties.InsertUpdate
 
         Return s
 

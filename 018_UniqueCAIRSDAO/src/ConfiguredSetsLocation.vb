@@ -22,10 +22,10 @@ Public Class ConfiguredSetsLocation
         Dim s As New DAOBaseHelper("Configured Sets Location", DAOBaseHelper.Options.None)
         Dim locationView As New View.ConfiguredSetsLocation
 
-        s.PrimarySortField = locationView.Fn(View.ConfiguredSetsLocation.Fields.Location)
+        s.PrimarySortField = locationView.Fn(View.ConfiguredSetsLocation.Fields.Site)
         s.SourceSchema = locationView
-        s.Actions.ListKey = Common.Actions.ActionsGeneric.ConfiguredSetsLocation.List
-        s.Displays.List = Common.DisplayItems.ConfiguredSetsLocation.List
+        s.Actions.ListKey = Common.Actions.ConfiguredSetsLocation.List
+        s.Displays.List = Common.Display.Keys.ConfiguredSetsLocation.List
 
         Return s
 
@@ -46,11 +46,11 @@ Public Class ConfiguredSetsLocation
 
         Select Case p_modelState.ActionKey
 
-            Case ActionsGeneric.ConfiguredSetsLocation.ListAll
+            Case Common.Actions.ConfiguredSetsLocation.ListAll
                 Do_ListAll(p_modelState)
 
 
-            Case ActionsGeneric.ConfiguredSetsLocation.ListSummary
+            Case Common.Actions.ConfiguredSetsLocation.ListSummary
                 DoSummaryList(p_modelState)
 
             Case Else

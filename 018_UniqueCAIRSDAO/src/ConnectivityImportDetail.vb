@@ -41,7 +41,7 @@ Friend Class ConnectivityImportDetail
 
         With New Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList
             _Settings.PrimarySortField = .Fn(ConnectivityImportDetailList.Fields.Import_Status)
-            _Settings.SecondarySortField = .Fn(ConnectivityImportDetailList.Fields.Cable) & "," & .Fn(ConnectivityImportDetailList.Fields.Terminal_Name) & "," & .Fn(ConnectivityImportDetailList.Fields.Pair)
+            _Settings.SecondarySortField = .Fn(ConnectivityImportDetailList.Fields.Connection_Name) & "," & .Fn(ConnectivityImportDetailList.Fields.Terminal_Name) & "," & .Fn(ConnectivityImportDetailList.Fields.Path_Number)
         End With
 
         _Settings.Displays.InsertUpdate = "ConnectivityImportDetail.InsertUpdate"
@@ -63,7 +63,7 @@ Friend Class ConnectivityImportDetail
 
     Private Sub DoListByConnectivity(ByVal p_modelState As ModelState)
         Dim _schConnectivityImportDetail As New Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail
-        DoList(p_modelState, "ConnectivityImportDetail.List.ByConnectivity", _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross_Site), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.SiteName) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.CableANSIName))
+        DoList(p_modelState, "ConnectivityImportDetail.List.ByConnectivity", _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross_Site), " ORDER BY " & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Cross_Site) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Building_Name) & "," & _schConnectivityImportDetail.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetail.Fields.Connection_Name))
     End Sub
 
     Protected Overrides Sub DoSummaryList(ByVal p_modelState As Utilities.ModelState)

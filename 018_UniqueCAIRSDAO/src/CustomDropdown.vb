@@ -69,11 +69,11 @@ Public Class CustomDropdown
 
         sqlCommand.AddRawSQLText("UPDATE " & lSchema.TableName)
         sqlCommand.AddRawSQLText(" SET ")
-        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.FieldCustomization.Fields.IsDropDown), "=", dropDownIsInEffect, DbType.Boolean)
+        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.FieldCustomization.Fields.Is_Drop_Down), "=", dropDownIsInEffect, DbType.Boolean)
         sqlCommand.AddRawSQLText(" WHERE ")
-        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.FieldCustomization.Fields.TableName), "=", tableName, DbType.String)
+        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.FieldCustomization.Fields.Table_Name), "=", tableName, DbType.String)
         sqlCommand.AddRawSQLText(" AND ")
-        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.FieldCustomization.Fields.FieldName), "=", fieldName, DbType.String)
+        sqlCommand.AddSQLExpression(lSchema.Fn(Schema.FieldCustomization.Fields.Original_Field_Name), "=", fieldName, DbType.String)
         sql.DB.ExecuteNonQuery(sqlCommand.BuildDbCommand)
     End Sub
 

@@ -10,8 +10,8 @@ Public Class DirectorySimpleList
 	End Sub
 	Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim helper As New DAOBase.DAOBaseHelper(New Common.Actions.DirectorySimpleList, "DirectorySimpleList")
-        helper.PrimarySortField = CType(Common.Schema.View.DirectorySimpleList.Fields.SwitchName, Common.Schema.View.DirectorySimpleList.Fields).ToString
-        helper.SecondarySortField = CType(Common.Schema.View.DirectorySimpleList.Fields.DirectoryNumber, Common.Schema.View.DirectorySimpleList.Fields).ToString
+        helper.PrimarySortField = CType(Common.Schema.View.DirectorySimpleList.Fields.SwitchGUID, Common.Schema.View.DirectorySimpleList.Fields).ToString
+        helper.SecondarySortField = CType(Common.Schema.View.DirectorySimpleList.Fields.Number, Common.Schema.View.DirectorySimpleList.Fields).ToString
         helper.SourceSchema = New Common.Schema.View.DirectorySimpleList
 
         helper.Displays.List = "DirectorySimpleList.List"
@@ -40,7 +40,7 @@ Public Class DirectorySimpleList
         Dim searchGroup As New Search.Group(Search.SearchOperator.AND)
 
         Dim i As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Publishing, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
-                        "=", Common.Schema.DirectoryLine.Publish_Options.Public, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
+                        "=", Common.Schema.DirectoryLine.Publish_Options.Published, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
 
         searchGroup.AddItemToSearch(i)
 
@@ -56,9 +56,9 @@ Public Class DirectorySimpleList
         Dim searchGroup As New Search.Group(Search.SearchOperator.AND)
 
         Dim publishItem As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Publishing, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
-                        "=", Common.Schema.DirectoryLine.Publish_Options.Public, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
+                        "=", Common.Schema.DirectoryLine.Publish_Options.Published, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
 
-        Dim statusItem As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Status, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
+        Dim statusItem As New Search.Item(CType(Common.Schema.View.DirectorySimpleList.Fields.Active_Or_Suspended, Common.Schema.View.DirectorySimpleList.Fields).ToString, _
                         "=", DTO.Table.DirectoryLine.Status.Active, Data.DbType.Byte, "", SimpleSqlFunctionType.None)
 
         searchGroup.AddItemToSearch(publishItem)

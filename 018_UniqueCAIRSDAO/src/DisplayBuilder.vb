@@ -934,7 +934,7 @@ Public Class DisplayBuilder
     sqlBuilder.AddRawSQLText(" FROM ")
     sqlBuilder.AddRawSQLText(tableSchema.TableName)
     Dim search As New Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
-    Dim fnTblNameInView As String = tableSchema.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView)
+    Dim fnTblNameInView As String = tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Table_Name)
     For Each tblInView As String In hstTables.Values
       Dim item As New Utilities.Search.Item(fnTblNameInView, "=", tblInView, DbType.String)
       search.AddItemToSearch(item)
@@ -966,15 +966,15 @@ Public Class DisplayBuilder
 
     Dim tableSchema As New Common.Schema.FieldCustomization
     sqlBuilder.AddRawSQLText("SELECT ")
-    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView))
+    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name))
     sqlBuilder.AddRawSQLText(",")
-    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName))
+    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name))
     sqlBuilder.AddRawSQLText(",")
-    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView))
+    sqlBuilder.AddRawSQLText(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Table_Name))
     sqlBuilder.AddRawSQLText(" FROM ")
     sqlBuilder.AddRawSQLText(tableSchema.TableName)
 
-    Dim fnTblNameInView As String = tableSchema.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView)
+    Dim fnTblNameInView As String = tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Table_Name)
     Dim search As New Utilities.Search.Group(Utilities.Search.SearchOperator.Or)
     For Each tblInView As String In hstTables.Values
       Dim item As New Utilities.Search.Item(fnTblNameInView, "=", tblInView, DbType.String)
@@ -998,9 +998,9 @@ Public Class DisplayBuilder
     Dim hstOutput As New Dictionary(Of String, DataRow)
     Dim tableSchema As New Common.Schema.FieldCustomization
 
-    Dim orFieldNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView)).Ordinal
-    Dim orFieldNameUser As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName)).Ordinal
-    Dim orTableNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView)).Ordinal
+    Dim orFieldNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name)).Ordinal
+    Dim orFieldNameUser As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name)).Ordinal
+    Dim orTableNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Table_Name)).Ordinal
     Dim FieldNameInView As String
     Dim FieldNameUser As String
     Dim TableNameInView As String
@@ -1029,9 +1029,9 @@ Public Class DisplayBuilder
     Dim customName As String
     Dim fullFieldName As String
 
-    Dim orFieldNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView)).Ordinal
-    Dim orFieldNameUser As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName)).Ordinal
-    Dim orTableNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView)).Ordinal
+    Dim orFieldNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name)).Ordinal
+    Dim orFieldNameUser As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name)).Ordinal
+    Dim orTableNameInView As Integer = dtCustomized.Columns(tableSchema.Fn(Common.Schema.FieldCustomization.Fields.Table_Name)).Ordinal
     'Loop through each record returned and set its field name.  If the field name is different than its custom name,
     '   add the field name and its custom name to the hashtable.
     For Each dr As DataRow In dtCustomized.Rows
@@ -1119,7 +1119,7 @@ Public Class DisplayBuilder
             Else
               If ht.Contains(colName) Then
                 dr = CType(ht(colName), DataRow)
-                col.Caption = CStr(dr(dbCollSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName)))
+                col.Caption = CStr(dr(dbCollSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name)))
               End If
             End If
           End If
@@ -1140,12 +1140,12 @@ Public Class DisplayBuilder
     '   or the table-name & ".Guid" (meaning that the FtoreignKey is the ALpha ID and not the GUID).
     'to compare, the setting fld has to be the full name including the table name, eg., "asgtGUID"
     For Each dr As DataRow In dt.Rows
-      fldName = dr(dc.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView)).ToString
+      fldName = dr(dc.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name)).ToString
       For Each col As DataColumn In dtMain.Columns
         If col.DataType.ToString <> GetType(Guid).ToString Then
 
           If col.ColumnName = fldName Then
-            col.Caption = dr(dc.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName)).ToString
+            col.Caption = dr(dc.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name)).ToString
             Exit For
           End If
         End If
@@ -1192,7 +1192,7 @@ Public Class DisplayBuilder
         col.Caption = fld1(0).ToString
       Else
         Dim dr As DataRow = dsLookUp.Tables(0).Rows(0)
-        col.Caption = dr(dbCollSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName)).ToString
+        col.Caption = dr(dbCollSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name)).ToString
       End If
     Else
       If relCustFieldCaption <> String.Empty Then 'If the Relationship CustomTranslatedFieldName is set then set this as the field name.
@@ -1203,7 +1203,7 @@ Public Class DisplayBuilder
           col.Caption = fld1(0).ToString
         Else
           Dim dr As DataRow = dsLookUp.Tables(0).Rows(0)
-          col.Caption = dr(dbCollSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName)).ToString
+          col.Caption = dr(dbCollSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name)).ToString
         End If
       End If
     End If
@@ -1226,12 +1226,12 @@ Public Class DisplayBuilder
     Dim cc As New Common.Schema.FieldCustomization
 
     sqlBuilder.AddRawSQLText("SELECT ")
-    sqlBuilder.AddRawSQLText(cc.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName) & ", " &
-                             cc.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView) & " ")
+    sqlBuilder.AddRawSQLText(cc.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name) & ", " &
+                             cc.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name) & " ")
     sqlBuilder.AddRawSQLText("FROM ")
     sqlBuilder.AddRawSQLText(cc.TableName & " ")
     sqlBuilder.AddRawSQLText("WHERE ")
-    sqlBuilder.AddSQLExpression(cc.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView), "=", tableName, DbType.String)
+    sqlBuilder.AddSQLExpression(cc.Fn(Common.Schema.FieldCustomization.Fields.Table_Name), "=", tableName, DbType.String)
 
     daFields.SelectCommand = sqlBuilder.BuildDbCommand()
     daFields.SelectCommand.Connection = cairsDbConnection
@@ -1249,14 +1249,14 @@ Public Class DisplayBuilder
 
       For i As Integer = 0 To lookUpFieldName.Length - 1
         sqlBuilder.AddRawSQLText("SELECT ")
-        sqlBuilder.AddRawSQLText(cc.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName) & ", " &
-                                 cc.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView) & " ")
+        sqlBuilder.AddRawSQLText(cc.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name) & ", " &
+                                 cc.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name) & " ")
         sqlBuilder.AddRawSQLText("FROM ")
         sqlBuilder.AddRawSQLText(cc.TableName & " ")
         sqlBuilder.AddRawSQLText("WHERE ")
-        sqlBuilder.AddSQLExpression(cc.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView), "=", tableName, DbType.String)
+        sqlBuilder.AddSQLExpression(cc.Fn(Common.Schema.FieldCustomization.Fields.Table_Name), "=", tableName, DbType.String)
         sqlBuilder.AddAndClause()
-        sqlBuilder.AddSQLExpression(cc.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView), "=", lookUpFieldName(i), DbType.String)
+        sqlBuilder.AddSQLExpression(cc.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name), "=", lookUpFieldName(i), DbType.String)
 
         daFields.SelectCommand = sqlBuilder.BuildDbCommand()
         daFields.SelectCommand.Connection = cairsDbConnection
@@ -1276,7 +1276,7 @@ Public Class DisplayBuilder
     For Each dt As DataTable In dsFields.Tables
       For Each dr As DataRow In dt.Rows
         'Loop through the rows returned by the query and key each row by its field name.
-        Dim fieldName As String = dr(dc.Fn(Common.Schema.FieldCustomization.Fields.FieldNameInView)).ToString
+        Dim fieldName As String = dr(dc.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name)).ToString
         Dim dr1 As DataRow = dr
         ' Hashtable.Add throws on a repeated field name for the same table.
         ht.Add(fieldName, dr1)
@@ -1400,7 +1400,7 @@ Public Class DisplayBuilder
 
     sqlBuilder.AddRawSQLText("SELECT * FROM " & dcFieldCustomization.TableName & " ")
     sqlBuilder.AddRawSQLText("WHERE ")
-    sqlBuilder.AddSQLExpression(dcFieldCustomization.Fn(Common.Schema.FieldCustomization.Fields.TableNameInView), "=", tblName, DbType.String)
+    sqlBuilder.AddSQLExpression(dcFieldCustomization.Fn(Common.Schema.FieldCustomization.Fields.Table_Name), "=", tblName, DbType.String)
 
     Return sqlBuilder.BuildDbCommand()
 

@@ -316,7 +316,7 @@ Public Class DropDowns
                            hasDto = True
                        End If
 
-                   Case (New Schema.EquipmentServiceItem).Fn(Schema.EquipmentServiceItem.Fields.ParentGUID, True)
+                   Case (New Schema.EquipmentServiceItem).Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID, True)
                        If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") AndAlso p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
                            BuildDbDropDown(dCol.ColumnName, Schema.EquipmentServiceMain.TblName, Schema.EquipmentServiceMain.Fields.GUID.ToString, Schema.EquipmentServiceMain.Fields.Name.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
@@ -374,7 +374,7 @@ Public Class DropDowns
                        ' these columns are left as they are.
                        BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
 
-                   Case (New Schema.AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.ReasonCode, True)
+                   Case (New Schema.AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.BillingAccountGUID, True)
                        BuildDropDownForBillingAccountGUID_ImportExternalData(dCol, p_modelState, hasDto)
 
                    Case (New Schema.AccountStatusManagement).Fn(Schema.AccountStatusManagement.Fields.Status, True)
@@ -2217,8 +2217,8 @@ Public Class DropDowns
                ' blank customization resets the caption to the field name.
                fieldCustomizationSchema = New Schema.FieldCustomization()
                fieldCustomizationData = dispBuilder.GetFieldCustomizationTable(drpDownArgs.SourceTableName)
-               keyOrdinal = fieldCustomizationData.Columns(fieldCustomizationSchema.Fn(Schema.FieldCustomization.Fields.ViewField)).Ordinal
-               valueOrdinal = fieldCustomizationData.Columns(fieldCustomizationSchema.Fn(Schema.FieldCustomization.Fields.CustomCaption)).Ordinal
+               keyOrdinal = fieldCustomizationData.Columns(fieldCustomizationSchema.Fn(Schema.FieldCustomization.Fields.Original_Field_Name)).Ordinal
+               valueOrdinal = fieldCustomizationData.Columns(fieldCustomizationSchema.Fn(Schema.FieldCustomization.Fields.Custom_Field_Name)).Ordinal
 
                For Each dr As DataRow In fieldCustomizationData.Rows
                    schemaFieldKey = dr(keyOrdinal).ToString

@@ -49,7 +49,7 @@ Public Class EquipmentServiceGlobalChange
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
         Dim vendorLinks As New Generic.List(Of Guid)
         For Each row As DataRow In ds.Tables(0).Rows
-            Dim billableCostGUID As Guid = CType(row(schemaChange.Fn(Schema.View.EquipmentServiceItemGlobalEdit.Fields.BillableCostGUID)), Guid)
+            Dim billableCostGUID As Guid = CType(row(schemaChange.Fn(Schema.View.EquipmentServiceItemGlobalEdit.Fields.EquipmentServiceMainGUID)), Guid)
 
             If vendorLinks.Contains(billableCostGUID) = False Then
                 vendorLinks.Add(billableCostGUID)

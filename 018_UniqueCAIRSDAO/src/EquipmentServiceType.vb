@@ -19,7 +19,7 @@ Public Class EquipmentServiceType
     Private Shared Function Settings() As DAOBaseHelper
         Dim newsettings As New DAOBaseHelper(New Actions.EquipmentServiceType, "Equipment Service Type")
 
-        newsettings.PrimarySortField = Schema.EquipmentServiceType.Fields.NAME.ToString()
+        newsettings.PrimarySortField = Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type.ToString()
         newsettings.SourceSchema = New Schema.EquipmentServiceType()
 
         newsettings.Displays.InsertUpdate = "EquipmentServiceType.InsertUpdate"
@@ -47,7 +47,7 @@ Public Class EquipmentServiceType
 
     Protected Overrides Sub DoList(ByVal p_modelState As ModelState)
 
-        Dim keyBillabele As String = Schema.EquipmentServiceType.Fields.ISBILLABLE.ToString()
+        Dim keyBillabele As String = Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString()
         ' With no ISBILLABLE entry, the list is unfiltered and the NAME caption is left as the
         ' base set it.
         If Not p_modelState.HashTable.Contains(keyBillabele) Then
@@ -90,11 +90,11 @@ Public Class EquipmentServiceType
 
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
         ' This expects a DataSet whose first table has a NAME column. Without one it throws.
-        ds.Tables(0).Columns(Schema.EquipmentServiceType.Fields.NAME.ToString()).Caption = caption
+        ds.Tables(0).Columns(Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type.ToString()).Caption = caption
     End Sub
 
     Private Sub SetBillableCostTypeNameCaption(ByVal p_modelState As ModelState)
-        Dim keyBillabele As String = Schema.EquipmentServiceType.Fields.ISBILLABLE.ToString()
+        Dim keyBillabele As String = Schema.EquipmentServiceType.Fields.Is_Service_Type.ToString()
         ' When no ISBILLABLE entry is present, the caption is left unchanged.
         If p_modelState.HashTable.Contains(keyBillabele) Then
             Dim billableValue As Boolean = CBool(p_modelState.HashTable(keyBillabele))

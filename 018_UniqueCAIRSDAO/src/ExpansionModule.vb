@@ -46,7 +46,7 @@ Public Class ExpansionModule
 
 		newGrp.AddItemToSearch(New Item(CType(Common.Schema.ExpansionModule.Fields.Switch_Type, Common.Schema.ExpansionModule.Fields).ToString, "=", switchType, Data.DbType.Int32, "", SimpleSqlFunctionType.None))
 
-		Dim ds As DataSet = MyBase.DoList_WithSearch(p_modelState, newGrp, Nothing)
+		Dim ds As DataSet = MyBase.DoList_WithSearch(p_modelState, newGrp)
 
 		' Hashtable.Add throws if a "DataSet" key is already present.
 		p_modelState.HashTable.Add("DataSet", ds)

@@ -358,7 +358,7 @@ Public Class FieldCustomization
                 row(fc.[Fn](Unique.CAIRS.Common.Schema.FieldCustomization.Fields.Data_Type, False)) = columnSchema.DataType.ToString()
                 row(fc.[Fn](Unique.CAIRS.Common.Schema.FieldCustomization.Fields.Required_By_System, False)) = Not columnSchema.AllowDBNull
                 ' Only Decimal columns are marked as money.
-                row(fc.[Fn](Unique.CAIRS.Common.Schema.FieldCustomization.Fields.Is_Money, False)) = columnSchema.DataType Is GetType(Decimal)
+                row(fc.[Fn](Unique.CAIRS.Common.Schema.FieldCustomization.Fields.Is_Currency, False)) = columnSchema.DataType Is GetType(Decimal)
                 row(fc.[Fn](Unique.CAIRS.Common.Schema.FieldCustomization.Fields.Required_By_Admin, False)) = False
                 row(fc.[Fn](Unique.CAIRS.Common.Schema.FieldCustomization.Fields.Is_Drop_Down, False)) = False
                 dtMain.Rows.Add(row)
@@ -455,9 +455,9 @@ Public Class FieldCustomization
             If column.MaxLength > 0 AndAlso column.MaxLength <= 255 Then
                 newRow = dtMaxLengths.NewRow
                 ' The Table_Name field of this table holds the column name.
-                newRow(mlTempObj.[Fn](MaxLength.Fields.Table_Name)) = column.ColumnName
+                newRow(mlTempObj.[Fn](MaxLength.Fields.FieldName)) = column.ColumnName
                 newRow(mlTempObj.[Fn](MaxLength.Fields.MaxLength)) = column.MaxLength
-                newRow(mlTempObj.[Fn](MaxLength.Fields.AllowsNullValues)) = Not column.AllowDBNull
+                newRow(mlTempObj.[Fn](MaxLength.Fields.RequiredBySystem)) = Not column.AllowDBNull
                 dtMaxLengths.Rows.Add(newRow)
             End If
         Next

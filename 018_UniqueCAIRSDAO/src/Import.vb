@@ -58,7 +58,7 @@ Public Class Import
         ' class.
         If p_ModelState.HashTable.Contains("RestrictedActionClassName") Then
             daoCB.AddRawSQLText(" WHERE ")
-            daoCB.AddSQLExpression(ip.Fn(ImportProject.Fields.Helper_ActionClassName), "=", p_ModelState.HashTable("RestrictedActionClassName").ToString, DbType.String)
+            daoCB.AddSQLExpression(ip.Fn(ImportProject.Fields.[Action]), "=", p_ModelState.HashTable("RestrictedActionClassName").ToString, DbType.String)
         End If
 
         Dim importProjT As DataTable = daoHelper.FillDataTable(daoCB.BuildDbCommand(True), "DropDown_" + ImportProject.Fields.ConnString.ToString)

@@ -129,7 +129,7 @@ Public Class Interface411ColumnMapping
 
         sch_GUID = sch.Fn(Schema.Interface411_ColumnMapping.Fields.GUID)
         sch_411GUID = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Interface411GUID)
-        sch_Nena_Index = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Nena_Index)
+        sch_Nena_Index = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Sort_Index)
         sch_Table_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Table_Name)
         sch_Field_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Field_Name)
         sch_Cust_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Custom_Name)
@@ -192,7 +192,7 @@ Public Class Interface411ColumnMapping
         Dim sch_Field_Name As String
         Dim sch_Cust_Name As String
 
-        sch_Nena_Index = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Nena_Index)
+        sch_Nena_Index = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Sort_Index)
         sch_Table_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Table_Name)
         sch_Field_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Field_Name)
         sch_Cust_Name = sch.Fn(Schema.Interface411_ColumnMapping.Fields.Custom_Name)

@@ -49,7 +49,7 @@ Public Class LatePaymentNoticeMain
         Dim itmLatePayNoticeMain As LatePaymentNoticeBody = New LatePaymentNoticeBody
         ' Loads the LatePaymentNoticeBody rows into the same model state after the main
         ' record.
-        MyBase.DoSelectWithoutDisplay(p_modelState, itmLatePayNoticeMain, itmLatePayNoticeMain.Fn(LatePaymentNoticeBody.Fields.LetterName))
+        MyBase.DoSelectWithoutDisplay(p_modelState, itmLatePayNoticeMain, itmLatePayNoticeMain.Fn(LatePaymentNoticeBody.Fields.NoticeTemplateGUID))
     End Sub
 
     Protected Overrides Sub DoUpdate(ByVal p_modelState As Utilities.ModelState)

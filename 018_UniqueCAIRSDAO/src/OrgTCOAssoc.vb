@@ -29,7 +29,7 @@ Public Class OrgTCOAssoc
 		dbh.PrimarySortField = Common.Schema.OrgTCOAssoc.Fields.OrgGUID.ToString()
 		dbh.SourceSchema = New Common.Schema.OrgTCOAssoc()
 		' No list display is set here; only the insert/update display is configured.
-		dbh.Displays.InsertUpdate = Common.Display.Keys.OrgTCOAssoc.InsertUpdateKey
+		dbh.Displays.InsertUpdate = Common.Display.Keys.OrgTCOAssoc.InsertUpdate
 
 		Return dbh
 	End Function

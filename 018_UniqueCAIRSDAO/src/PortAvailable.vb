@@ -15,7 +15,7 @@ Public Class PortAvailable : Inherits DAOBase
         result.Displays.List = "PortAvailable.List"
         result.Displays.InsertUpdate = "PortAvailable.InsertUpdate"
         result.PrimarySortField = viewSchema.Fn(Schema.PortDetail.Fields.Port_Name)
-        result.ParentGuidFieldName = viewSchema.Fn(Schema.PortDetail.Fields.SwitchGuid)
+        result.ParentGuidFieldName = viewSchema.Fn(Schema.PortDetail.Fields.PortGroupGUID)
         Return result
     End Function
 End Class

@@ -226,11 +226,11 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText("SELECT ")
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.DSNCharges, True) & " + ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.TaxCharges, True) & " + ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Call_Charge, True) & " + ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_OneTime_Charge, True) & " + ")
     ' TotalCharges is the SQL sum of three view columns, for example 10.00 + 1.50 + 3.00 =
     ' 14.50. If any one of them is NULL, that row's total is NULL.
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.PhoneLineCountCharges, True) & " AS TotalCharges ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Recurring_Charge, True) & " AS TotalCharges ")
 
     'Part of sql statement
     '******************************
@@ -336,9 +336,9 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText("SELECT ")
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.DSNCharges, True) & " + ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.TaxCharges, True) & " + ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.PhoneLineCountCharges, True) & " AS TotalCurrentCharges ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Call_Charge, True) & " + ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_OneTime_Charge, True) & " + ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Recurring_Charge, True) & " AS TotalCurrentCharges ")
 
     'Part of sql statement
     '******************************
@@ -443,9 +443,9 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText("SELECT ")
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.DSNCharges, True) & " + ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.TaxCharges, True) & " + ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.PhoneLineCountCharges, True) & " AS TotalCurrentCharges ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Call_Charge, True) & " + ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_OneTime_Charge, True) & " + ")
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Recurring_Charge, True) & " AS TotalCurrentCharges ")
 
     'Part of sql statement
     '******************************

@@ -64,7 +64,7 @@ Public Class ResourceManager
         Dim cmd As New TCOMain
         cmd.ListManagingSubscribers_DoList( _
             p_modelState, Me.m_UserPrivs, _
-            Unique.CAIRS.Common.Schema.View.SubscriberManagerAssocList.AdditionalFields.Organization_Abbreviation)
+            Unique.CAIRS.Common.Schema.View.SubscriberManagerAssocList.AdditionalFields.ResourceManagerIdentityGUID)
     End Sub
 
     ''' <summary>
@@ -78,7 +78,7 @@ Public Class ResourceManager
 
         command.UpdateManagingSubscribers_DoUpdate( _
             p_modelState, Me.m_UserPrivs, manager, _
-            Schema.View.SubscriberManagerAssocList.AdditionalFields.Organization_Abbreviation)
+            Schema.View.SubscriberManagerAssocList.AdditionalFields.ResourceManagerIdentityGUID)
 
     End Sub
 

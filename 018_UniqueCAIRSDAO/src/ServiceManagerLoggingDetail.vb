@@ -41,11 +41,11 @@ Public Class ServiceManagerLoggingDetail
 
         Dim srvMgrLogGUID As Guid = Utilities.GuidHelper.ObjectToGuid(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ServiceManagerLogGUID)))
 
-        Dim Module_Name As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ModuleName)), String)
+        Dim Module_Name As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.System)), String)
         Dim Exception_Type As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.FullException)), String)
         Dim Message As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Message)), String)
-        Dim ParentMethod As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ParentMethod)), String)
-        Dim StackTrace As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.StackTrace)), String)
+        Dim ParentMethod As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Action)), String)
+        Dim StackTrace As String = CType(p_modelState.HashTable(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Description)), String)
 
         Dim dtServiceExceptionLog As DataTable = GetServiceExceptionLog_Blank()
         Dim newDataRow As DataRow = dtServiceExceptionLog.NewRow
@@ -57,11 +57,11 @@ Public Class ServiceManagerLoggingDetail
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Date_Time)) = Now
 
         ' Missing or empty text fields are stored as "(undefined)" rather than left empty.
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ModuleName)) = CreateNonNullString(Module_Name)
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.System)) = CreateNonNullString(Module_Name)
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.FullException)) = CreateNonNullString(Exception_Type)
         newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Message)) = CreateNonNullString(Message)
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.ParentMethod)) = CreateNonNullString(ParentMethod)
-        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.StackTrace)) = CreateNonNullString(StackTrace)
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Action)) = CreateNonNullString(ParentMethod)
+        newDataRow(exLogSchema.Fn(CAIRS.Common.Schema.ServiceManagerLoggingDetail.Fields.Description)) = CreateNonNullString(StackTrace)
 
 
         dtServiceExceptionLog.Rows.Add(newDataRow)

@@ -52,7 +52,7 @@ Public Class SetMainScriptHistory
         Dim grpMain As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
 
         'Search for it
-        grpMain.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetMainScriptHistory.Fields.SCRIPT_GUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
+        grpMain.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetMainScriptHistory.Fields.SetGUID.ToString, "=", p_modelState.HashTable("GUID"), DbType.Guid))
 
         'Get it
         Dim _listDataSet As DataSet = DoList_WithSearch(p_modelState, grpMain)

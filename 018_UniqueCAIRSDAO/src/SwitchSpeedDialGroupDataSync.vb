@@ -60,6 +60,6 @@ Public Class SwitchSpeedDialGroupDataSync
     ''' </summary>
     Protected Overrides Sub AddAdditionalSearchCriteria(ByVal projectGuid As Guid, ByVal cmdBldr As Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder, ByVal searchText As String, ByVal notInSwitch As Boolean)
         'Only searches by the switch data DN number.
-        cmdBldr.AddSQLExpression(Common.Schema.SwitchSpeedDialGroupMember.Fields.Switch_Data_DN.ToString, "=", searchText, DbType.String)
+        cmdBldr.AddSQLExpression(Common.Schema.SwitchSpeedDialGroupMember.Fields.Number.ToString, "=", searchText, DbType.String)
     End Sub
 End Class

@@ -26,7 +26,7 @@ Friend Class TabDelimitedCallRecordExport
 
 	Private Property BilledHistoryGuid As Guid
 	Private Property IsAccountMissionFunded As Boolean
-	Private Property SchCalls As CallRecordList
+	Private Property SchCalls As Common.Schema.View.CallRecordList
 	Private Property DictCallTypeWithTypeOfService As Dictionary(Of String, LoadCallTypeTypeOfServiceInfo.TypeOfServiceInfo)
 	Private Property CallTypeFieldInfo As FieldReaderInfo
 
@@ -38,7 +38,7 @@ Friend Class TabDelimitedCallRecordExport
 		MyBase.New(p_reader)
 
 		Me.BilledHistoryGuid = p_billedHistoryGuid
-		Me.SchCalls = New CallRecordList
+		Me.SchCalls = New Common.Schema.View.CallRecordList
 	End Sub
 
 #End Region

@@ -68,7 +68,7 @@ Public Class UCE_Rates : Inherits DAOBase
         rVal.PrimarySortField = Common.Schema.UCE_Rates.Fields.EffectiveFromDate.ToString
         rVal.Displays.InsertUpdate = "UCE_Rates.InsertUpdate"
         rVal.Displays.List = "UCE_Rates.List"
-        rVal.ParentGuidFieldName = Common.Schema.UCE_Rates.Fields.ExchangeRateGUID.ToString
+        rVal.ParentGuidFieldName = Common.Schema.UCE_Rates.Fields.RateGroupsGUID.ToString
         Return rVal
     End Function
 

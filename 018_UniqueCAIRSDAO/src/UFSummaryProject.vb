@@ -52,9 +52,9 @@ Public Class UFSummaryProject
         Dim ufs As New UFFinancialSummary
         Dim helper As New DAOHelper
         Dim dcb As New DAOHelper.DAOCommandBuilder(helper)
-        Dim chargeField As String = ufs.Fn(UFBaseSummary.Fields.WholeCharge)
-        Dim dateField As String = ufs.Fn(UFBaseSummary.Fields.Billing_Cycle_Start_Date)
-        Dim projectGUIDField As String = ufs.Fn(UFBaseSummary.Fields.FKProjectGUID)
+        Dim chargeField As String = ufs.Fn(UFBaseSummary.Fields.Charge)
+        Dim dateField As String = ufs.Fn(UFBaseSummary.Fields.Bill_To_Date)
+        Dim projectGUIDField As String = ufs.Fn(UFBaseSummary.Fields.SiteGUID)
         Dim strFromDate As String = p_modelState.HashTable("FromDate").ToString
         Dim strToDate As String = p_modelState.HashTable("ToDate").ToString
         Dim dtProjects As DataTable = CType(p_modelState.HashTable("DataTable"), DataTable)
@@ -117,7 +117,7 @@ Public Class UFSummaryProject
     ''' </summary>
     Private Sub DoGetTableInRange(ByVal p_modelState As ModelState)
         Dim ufs As New UFFinancialSummary
-        Dim strFields As String = ufs.Fn(UFBaseSummary.Fields.Billing_Cycle_Start_Date)
+        Dim strFields As String = ufs.Fn(UFBaseSummary.Fields.Bill_To_Date)
         Dim dtFromDate As DateTime = CType(p_modelState.HashTable("FromDate"), DateTime)
         Dim dtToDate As DateTime = CType(p_modelState.HashTable("ToDate"), DateTime)
         Dim name As String = CType(p_modelState.HashTable("Name"), String)
@@ -155,7 +155,7 @@ Public Class UFSummaryProject
         Dim usa As New Common.Schema.UFSummaryProjectSiteAssoc
         Dim fieldSiteGUID As String = usa.Fn(Common.Schema.UFSummaryProjectSiteAssoc.Fields.SiteGUID)
         Dim ufs As New UFFinancialSummary
-        Dim fieldProjectGUID As String = ufs.Fn(UFFinancialSummary.Fields.FKProjectGUID)
+        Dim fieldProjectGUID As String = ufs.Fn(UFFinancialSummary.Fields.SiteGUID)
 
         '--- Add the sites of the selected project current hierarchy level to narrow the search
         For Each row As DataRow In dtSiteAssoc.Rows

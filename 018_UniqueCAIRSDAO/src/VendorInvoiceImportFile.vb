@@ -348,11 +348,11 @@ Public Class VendorInvoiceImportFile
         Dim fnStatus As String = fieldNames.Fn(Common.Schema.VendorInvoiceImportFileRawDataRow.Fields.Status)
 
         cmdFindFailedInvoices.AddRawSQLText("UPDATE " & fieldNames.TableName & " SET ")
-        cmdFindFailedInvoices.AddRawSQLText(fnStatus & " = '" & CByte(Unique.CAIRS.Core.Business.CESProcess.StatusSub.Ready) & "' ")
+        cmdFindFailedInvoices.AddRawSQLText(fnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFileRawDataRow.ProcessStatus.Ready) & "' ")
         cmdFindFailedInvoices.AddRawSQLText(" WHERE ")
         cmdFindFailedInvoices.AddSQLExpression(fnVendorInvFileGUID, "=", vendorInvoiceImportFile, DbType.Guid)
         cmdFindFailedInvoices.AddRawSQLText(" AND ")
-        cmdFindFailedInvoices.AddRawSQLText(fnStatus & " = '" & CByte(Unique.CAIRS.Core.Business.CESProcess.StatusSub.Failed) & "' ")
+        cmdFindFailedInvoices.AddRawSQLText(fnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFileRawDataRow.ProcessStatus.Failed) & "' ")
         Dim cmd As System.Data.Common.DbCommand = cmdFindFailedInvoices.BuildDbCommand(True)
 
         helper.DB.ExecuteNonQuery(cmd)
@@ -640,11 +640,11 @@ Public Class VendorInvoiceImportFile
         cmdUpdateStatus.AddSQLExpression(schemaInvFile.FnVendorInvoiceGUID, "=", relatedGuid, DbType.Guid)
 
         cmdUpdateStatus.AddRawSQLText(" AND (")
-        cmdUpdateStatus.AddRawSQLText(schemaInvFile.FnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFile.Status.Ready) & "' ")
+        cmdUpdateStatus.AddRawSQLText(schemaInvFile.FnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFile.Status.Ready_For_CES_Process) & "' ")
         cmdUpdateStatus.AddRawSQLText(" OR ")
-        cmdUpdateStatus.AddRawSQLText(schemaInvFile.FnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFile.Status.TransferCancel) & "' ")
+        cmdUpdateStatus.AddRawSQLText(schemaInvFile.FnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFile.Status.Upload_Cancelled) & "' ")
         cmdUpdateStatus.AddRawSQLText(" OR ")
-        cmdUpdateStatus.AddRawSQLText(schemaInvFile.FnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFile.Status.TransferNotStarted) & "' )")
+        cmdUpdateStatus.AddRawSQLText(schemaInvFile.FnStatus & " = '" & CByte(DTO.Table.VendorInvoiceImportFile.Status.Not_Started) & "' )")
 
         Dim cmd As System.Data.Common.DbCommand = cmdUpdateStatus.BuildDbCommand(True)
 

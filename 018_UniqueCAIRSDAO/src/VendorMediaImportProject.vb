@@ -60,7 +60,7 @@ Public Class VendorMediaImportProject
   Protected Overrides Sub ManageCustomActionKey(ByVal p_modelState As Utilities.ModelState)
 
     Select Case p_modelState.ActionKey
-      Case m_actionClass.LIST_ImportedCalls
+      Case m_actionClass.ListImportedCallsProjectLevel
         Dim ActiveCall As New ActiveCalls
         ActiveCall.ListByImportProject(p_modelState, Me.m_UserPrivs, True)
         Return
@@ -75,7 +75,7 @@ Public Class VendorMediaImportProject
         ActiveCall_ImportedCallsFileLevel.ListByImportProject(p_modelState, Me.m_UserPrivs, False)
         Return
 
-      Case m_actionClass.LIST_ImportedOneTimeCharges
+      Case m_actionClass.ListImportedOneTimeChargesProjectLevel
         DoListImportedOneTimeCharges(p_modelState, View.VendorMediaImportEquipmentServiceDetailSingle.Fields.VendorMediaImportProjectGuid)
         Return
 

@@ -22,6 +22,11 @@ Public Class WorkOrder
 #Region "GVS"
 
     ''' <summary>
+    ''' The model-state key of the work order GUID (the client's work-order windows store it under "WorkOrderGUID").
+    ''' </summary>
+    Public Const WORK_ORDER_GUID As String = "WorkOrderGUID"
+
+    ''' <summary>
     ''' Set to True by UpdateWorkCenters when a work center's status differs from the stored
     ''' one. It is read by SendUserUpdatesOnWorkCenterUpdate later in the same save, and nothing
     ''' in this class sets it back to False.

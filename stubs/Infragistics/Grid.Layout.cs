@@ -81,6 +81,13 @@ namespace Infragistics.Win.UltraWinGrid
         private UltraGridOverride overrideSettings;
         private GroupByBox groupByBox;
         private BandsCollection bands;
+
+        /// <summary>Sizes the cards of the bands shown as cards to their contents (the columns of the visible rows; hidden columns too when asked).</summary>
+        public void PerformAutoResizeCards(bool sizeHiddenColumns = false)
+        {
+            foreach (UltraGridBand band in Bands)
+                if (band.CardView) band.PerformAutoResizeColumns(sizeHiddenColumns, PerformAutoSizeType.VisibleRows);
+        }
         private ValueListsCollection valueLists;
         private AppearancesCollection appearances;
         private AutoFitStyle autoFitStyle;

@@ -53,6 +53,8 @@ namespace Infragistics.Win.UltraWinGrid
         public int GroupByRowPadding { get; set; } = -1;
         public int GroupByRowSpacingAfter { get; set; } = -1;
         public int GroupByRowSpacingBefore { get; set; } = -1;
+        public int RowSpacingAfter { get; set; } = -1;
+        public int RowSpacingBefore { get; set; } = -1;
         public HeaderPlacement HeaderPlacement { get; set; }
         public HeaderStyle RowSelectorStyle { get; set; }
         public RowSizing RowSizing { get { return rowSizing; } set { Set(ref rowSizing, value); } }
@@ -247,6 +249,8 @@ namespace Infragistics.Win.UltraWinGrid
     public class CardSettings
     {
         public CardScrollbars CardScrollbars { get; set; }
+        /// <summary>Width of the card view's label column (kept; the stand-in grid shows no cards).</summary>
+        public int LabelWidth { get; set; }
     }
 
     public partial class UltraGridBand

@@ -750,6 +750,14 @@ namespace SqlServerStandIn
             }
         }
 
+        /// <summary>A common table expression that names itself is read by PostgreSQL only after WITH RECURSIVE.</summary>
+        public override void Visit(WithCtesAndXmlNamespaces node)
+        {
+            bool recursive = node.CommonTableExpressions.Any(c => Enumerable.Range(c.QueryExpression.FirstTokenIndex, c.QueryExpression.LastTokenIndex - c.QueryExpression.FirstTokenIndex + 1)
+                .Any(i => string.Equals(_t[i].Text, c.ExpressionName.Value, StringComparison.OrdinalIgnoreCase)));
+            if (recursive && Is(node.FirstTokenIndex, "WITH")) Replace(node.FirstTokenIndex, node.FirstTokenIndex, () => "WITH RECURSIVE");
+        }
+
         public override void Visit(CreateViewStatement node) => DropOptionList(node.ViewOptions);
 
         public override void Visit(AlterViewStatement node) => DropOptionList(node.ViewOptions);

@@ -20,13 +20,15 @@ Partial Public Class AddModifyDisplayControl
     End Property
     Private m_workOrderAttached As Boolean
 
-    ''' <summary>Fills the empty site, building and switch fields of a new record from its work order.</summary>
-    Public Sub AutofillFieldsFromWorkPackage()
-        If WorkOrderInfo Is Nothing OrElse Not IsNewRecord Then Exit Sub
-        AutofillField("SiteGUID", WorkOrderInfo.SiteGUID)
-        If WorkOrderInfo.BuildingGUID.HasValue Then AutofillField("BuildingGUID", WorkOrderInfo.BuildingGUID.Value)
-        If WorkOrderInfo.SwitchGUID.HasValue Then AutofillField("SwitchGUID", WorkOrderInfo.SwitchGUID.Value)
-    End Sub
+    ''' <summary>Fills the empty site, building and switch fields of a new record from its work order;
+    ''' True when it filled any of them.</summary>
+    Public Function AutofillFieldsFromWorkPackage() As Boolean
+        If WorkOrderInfo Is Nothing OrElse Not IsNewRecord Then Return False
+        Dim filled As Boolean = AutofillField("SiteGUID", WorkOrderInfo.SiteGUID)
+        If WorkOrderInfo.BuildingGUID.HasValue Then filled = AutofillField("BuildingGUID", WorkOrderInfo.BuildingGUID.Value) OrElse filled
+        If WorkOrderInfo.SwitchGUID.HasValue Then filled = AutofillField("SwitchGUID", WorkOrderInfo.SwitchGUID.Value) OrElse filled
+        Return filled
+    End Function
 
     ''' <summary>The record's site (its SiteGUID field, as the work order fills it); Nothing when the record has none.</summary>
     Public ReadOnly Property SiteGuidInAMC As Object
@@ -35,9 +37,10 @@ Partial Public Class AddModifyDisplayControl
         End Get
     End Property
 
-    Private Sub AutofillField(ByVal fieldName As String, ByVal value As Guid)
-        If value = Guid.Empty OrElse Not FieldExistsInPrimaryTable(fieldName) OrElse Not PrimaryDataRow.IsNull(fieldName) Then Exit Sub
+    Private Function AutofillField(ByVal fieldName As String, ByVal value As Guid) As Boolean
+        If value = Guid.Empty OrElse Not FieldExistsInPrimaryTable(fieldName) OrElse Not PrimaryDataRow.IsNull(fieldName) Then Return False
         CurrentFieldValue(fieldName, True, True, True) = value
-    End Sub
+        Return True
+    End Function
 
 End Class

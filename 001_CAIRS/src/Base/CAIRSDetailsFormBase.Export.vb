@@ -20,6 +20,16 @@ Partial Public Class CAIRSDetailsFormBase
         GetExportObjects_AddObjects(lstExport)
     End Sub
 
+    ''' <summary>
+    ''' A form that lets the user pick the sections to export adds this when none was picked (or
+    ''' the choice was cancelled): an empty list gets one text object saying so, so the export
+    ''' writes that note instead of stopping with the no-data message.
+    ''' </summary>
+    Protected Sub GetExportObjects_AddObjects_AddCancelIndicatorIfListIsEmpty(ByVal lstExport As List(Of ExportableBaseObject))
+        If lstExport.Count > 0 Then Exit Sub
+        lstExport.Add(New ExportableObject("No sections were selected for export.", "Export Cancelled", False))
+    End Sub
+
     ''' <summary>The export objects of the form (of its summary report when createSummaryReport).</summary>
     Public Function GetExportObjects(Optional ByVal createSummaryReport As Boolean = False) As List(Of ExportableBaseObject)
         Dim lstExport As New List(Of ExportableBaseObject)

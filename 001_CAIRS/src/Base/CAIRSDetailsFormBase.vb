@@ -25,4 +25,9 @@ Partial Public Class CAIRSDetailsFormBase
         DisplayMessage.ShowMessage("Records cannot be edited from this location.", MsgBoxStyle.Information)
     End Sub
 
+    ''' <summary>Shows this form inside the given window, in place of its current view (as the window shows its sub forms).</summary>
+    Public Sub ShowDetail(ByVal ownerWindow As CAIRSMainFormBase)
+        ownerWindow.ShowSubForm(Me)
+    End Sub
+
 End Class

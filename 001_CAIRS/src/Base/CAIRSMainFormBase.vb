@@ -34,7 +34,7 @@ Public Class CAIRSMainFormBase
     ''' Shows a data form inside this window: as an MDI child filling the client area when this
     ''' window is an MDI container, else docked in it.
     ''' </summary>
-    Protected Overridable Sub ShowSubForm(ByVal subForm As Form)
+    Protected Friend Overridable Sub ShowSubForm(ByVal subForm As Form)
         If subForm Is Nothing Then Exit Sub
         If Me.IsMdiContainer Then
             subForm.MdiParent = Me

@@ -151,6 +151,9 @@ Public Class CAIRSMenuListForm
     ''' <summary>The view the list was loaded with last.</summary>
     Protected m_lastViewLoaded As String
     Protected WithEvents grdPickList As GridControl
+    ''' <summary>The search box above the list (its banner shows the list's caption and image); it
+    ''' searches the list's grid, or the tree of a tree list. The voice commands search through it.</summary>
+    Friend WithEvents GridSearchControl1 As GridSearchControl
 
     Public Sub New()
         Me.New(Nothing, Nothing)
@@ -162,6 +165,10 @@ Public Class CAIRSMenuListForm
         grdPickList = New GridControl With {.Name = "grdPickList", .Dock = DockStyle.Fill}
         grdPickList.SelectTypeReadOnlyRow = SelectType.Single
         Me.Controls.Add(grdPickList)
+        GridSearchControl1 = New GridSearchControl With {.Name = "GridSearchControl1", .Dock = DockStyle.Top, .Height = 36}
+        GridSearchControl1.BannerLabelText = m_Settings.Caption
+        GridSearchControl1.BannerImage = m_Settings.BannerImage
+        Me.Controls.Add(GridSearchControl1)
         If Not String.IsNullOrEmpty(m_Settings.Caption) Then Me.Text = m_Settings.Caption
         If m_Settings.BannerImage IsNot Nothing Then Me.Icon = UI.Utilities.IconHelper.GetIcon(m_Settings.BannerImage)
     End Sub
@@ -223,6 +230,7 @@ Public Class CAIRSMenuListForm
     ''' <summary>Gives the grid the list ModelState; loadDataOnInit loads the rows now.</summary>
     Protected Overridable Sub InitForm_DoInit_InitGrid_InitControl(ByVal modelList As Unique.Utilities.ModelState, ByVal loadDataOnInit As Boolean)
         grdPickList.InitControl(modelList, False, True, loadDataOnInit)
+        GridSearchControl1.InitControl(grdPickList, "", True, True)
     End Sub
 
     Public Overrides Function GetUltraGrid() As UltraGrid

@@ -111,6 +111,7 @@ Public Class CAIRSMenuTreeForm
             m_treeController = CreateTreeController(listActionKey)
             CreateTreeControllerChildBands(m_treeController)
             RaiseEvent TreeControllerCreated(m_treeController)
+            GridSearchControl1.InitControl(m_treeController)
             LoadTreeData_SetCustomGrouping(m_treeController)
             LoadTreeDataAsync(m_treeController)
             Return True

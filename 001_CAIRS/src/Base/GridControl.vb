@@ -39,7 +39,7 @@ Partial Public Class GridControl
     Public Event initGrid(ByVal sender As Object, ByVal e As InitializeLayoutEventArgs)
     Public Event OutlookGroupByChanged(ByVal sender As Object, ByVal e As OutlookGroupByChangedEventArgs)
     ''' <summary>Raised after data was loaded and shown (also after LoadDataAsync).</summary>
-    Public Event AfterLoadData(ByVal sender As Object, ByVal e As EventArgs)
+    Public Event DataLoaded(ByVal sender As Object, ByVal e As EventArgs)
 
     Friend WithEvents uGrid As UltraGrid
     ''' <summary>The load indicator, shown over the grid while a load runs (forms may hide it themselves).</summary>
@@ -336,7 +336,7 @@ Partial Public Class GridControl
         Finally
             m_loading = False
         End Try
-        RaiseEvent AfterLoadData(Me, EventArgs.Empty)
+        RaiseEvent DataLoaded(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -432,6 +432,16 @@ Partial Public Class GridControl
         RotatingCircle1.Visible = True
         RotatingCircle1.BringToFront()
         RotatingCircle1.Active = True
+    End Sub
+
+    ''' <summary>Shows the load indicator while the grid's changes are being saved.</summary>
+    Public Sub BeforeSaveData()
+        TurnOnWait()
+    End Sub
+
+    ''' <summary>Ends the grid's loading (or saving) state: the load indicator goes away.</summary>
+    Public Sub AfterLoadData()
+        TurnOffWait()
     End Sub
 
     Public Sub TurnOffWait() Implements Unique.Utilities.BaseClass.IWaitConfigCustom.TurnOffWait

@@ -298,6 +298,18 @@ Partial Public Class GridSearchControl
         Return txtSearchText.Text
     End Function
 
+    ''' <summary>The text of the last search run (Nothing before the first).</summary>
+    Public ReadOnly Property SearchText As String
+        Get
+            Return m_SearchText
+        End Get
+    End Property
+
+    ''' <summary>Brings the "last search" link in front of the controls that a form laid over the box.</summary>
+    Public Sub SendLlkLastSearchBringToFront()
+        llkLastSearch.BringToFront()
+    End Sub
+
     ''' <summary>
     ''' The search text as a LIKE pattern: * becomes %, and without StartsWith the text may also
     ''' stand in the middle of a value.

@@ -120,6 +120,10 @@ Namespace Schema
             Product
             Source
             Standard
+            ' Appended for 018: PortalRunningBalance reads the account type as "0 or Nothing = Billing. 1 = Mission Funded";
+            ' BillingPeriod loads the cycle plan of the billing (customer payable) accounts.
+            Customer_Payable = 0
+            MF = 1
         End Enum
 
         ''' <summary>

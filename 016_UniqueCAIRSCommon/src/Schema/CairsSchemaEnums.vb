@@ -285,6 +285,7 @@ Namespace Schema
             Multiple_Channel
             NetworkDevicePortTypeGUID
             MultipleInConnGroup
+            IncludeCGInName
         End Enum
 
         Private Function GetFields() As DBFieldCollection
@@ -297,6 +298,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.NetworkDevicePortTypeGUID.ToString, False, GetType(Guid), , DbFieldDefault.SystemAssigned, NetworkDevicePortType.GUIDRelationship(""), , , _
                                        "Indicates what type of network device port that a connection of this type can connect to."))
             m_DbFields.Add(New DBField(TableName, Fields.MultipleInConnGroup.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultOff, , , , "Whether a connection group of this type holds multiple connections (018 Connectivity reads it)."))
+            m_DbFields.Add(New DBField(TableName, Fields.IncludeCGInName.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultOff, , , , "Whether a path of this type shows its connection group in its name (the client's connectivity control reads it; nullable, session-8 ruling)."))
             Return m_DbFields
         End Function
 

@@ -36,6 +36,14 @@ Namespace Schema
                 PortDirectoryNumber
                 DesignGuid
                 SetGUID
+                ' Columns the client's FacilitiesConnectivityControl names (CrossConnect's).
+                TerminalLinkGUID
+                AppearanceBayNumber
+                PerformBy
+                Plan
+                Working
+                TerminalName
+                ParentConnectivityGuid
             End Enum
         End Class
     End Class

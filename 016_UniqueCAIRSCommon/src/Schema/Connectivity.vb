@@ -166,6 +166,14 @@ Partial Public Class View
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.PortDirectoryNumber), Fields.PortDirectoryNumber.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.DesignGuid), Fields.DesignGuid.ToString)
       m_DbFields.Add(assignmentSchema.DBFieldItem(Schema.Assignment.Fields.SetGUID), Fields.SetGUID.ToString)
+      ' Named by the client's FacilitiesConnectivityControl.
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.TerminalLinkGUID), Fields.TerminalLinkGUID.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.AppearanceBayNumber), Fields.AppearanceBayNumber.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.PerformBy), Fields.PerformBy.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Plan), Fields.Plan.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Working), Fields.Working.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.TerminalName), Fields.TerminalName.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.ParentConnectivityGuid), Fields.ParentConnectivityGuid.ToString)
       Return m_DbFields
 
     End Function

@@ -59,6 +59,44 @@ Partial Public Class View
       ' Named by the client's set management (FrmConfSetDetailsNew): the path entry's level and product.
       m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.EntityLevel), Fields.EntityLevel.ToString, GetType(Int16)))
       m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.ProductName), Fields.ProductName.ToString, GetType(String)))
+      ' Named by the client's FacilitiesConnectivityControl: the path entry's display columns (CrossPath's).
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.Reference), Fields.Reference.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.RowId), Fields.RowId.ToString, GetType(Int32)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.RowKEY), Fields.RowKEY.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceConnectGuid), Fields.SourceConnectGuid.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourcePath), Fields.SourcePath.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourcePhysicalName), Fields.SourcePhysicalName.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceBuildingDisplayName), Fields.SourceBuildingDisplayName.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceTerminalName), Fields.SourceTerminalName.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceTerminalType), Fields.SourceTerminalType.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceConnectFrame), Fields.SourceConnectFrame.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceConnectRow), Fields.SourceConnectRow.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceMedium), Fields.SourceMedium.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceBay), Fields.SourceBay.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceUnit), Fields.SourceUnit.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.SourceUserComment), Fields.SourceUserComment.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationConnectionNumber), Fields.DestinationConnectionNumber.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationPhysicalName), Fields.DestinationPhysicalName.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationBuildingDisplay), Fields.DestinationBuildingDisplay.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationConnectFrame), Fields.DestinationConnectFrame.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationConnectRow), Fields.DestinationConnectRow.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationMedium), Fields.DestinationMedium.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.DestinationUserComment), Fields.DestinationUserComment.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.connectionNumber), Fields.connectionNumber.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.inTerminal), Fields.inTerminal.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.inFrame), Fields.inFrame.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.buildingNumber), Fields.buildingNumber.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.frameType), Fields.frameType.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.terminationDate), Fields.terminationDate.ToString, GetType(Date)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.terminalTypeKEY), Fields.terminalTypeKEY.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.terminalUsageKEY), Fields.terminalUsageKEY.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.terminalAppearanceKEY), Fields.terminalAppearanceKEY.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.terminalPositionKEY), Fields.terminalPositionKEY.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.appearanceKEY), Fields.appearanceKEY.ToString, GetType(Guid)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.appearanceNumber), Fields.appearanceNumber.ToString, GetType(Int32)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.appearanceType), Fields.appearanceType.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.PoleSpecs), Fields.PoleSpecs.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(crossConnectTest.TableName, crossConnectTest.Fn(CrossPath.Fields.ConnectionType), Fields.ConnectionType.ToString, GetType(Guid)))
 
       Return m_DbFields
 
@@ -148,6 +186,44 @@ Partial Public Class View
         ' Columns of CrossPath the client's set management names.
         EntityLevel
         ProductName
+        ' Columns of CrossPath the client's FacilitiesConnectivityControl names.
+        Reference
+        RowId
+        RowKEY
+        SourceConnectGuid
+        SourcePath
+        SourcePhysicalName
+        SourceBuildingDisplayName
+        SourceTerminalName
+        SourceTerminalType
+        SourceConnectFrame
+        SourceConnectRow
+        SourceMedium
+        SourceBay
+        SourceUnit
+        SourceUserComment
+        DestinationConnectionNumber
+        DestinationPhysicalName
+        DestinationBuildingDisplay
+        DestinationConnectFrame
+        DestinationConnectRow
+        DestinationMedium
+        DestinationUserComment
+        connectionNumber
+        inTerminal
+        inFrame
+        buildingNumber
+        frameType
+        terminationDate
+        terminalTypeKEY
+        terminalUsageKEY
+        terminalAppearanceKEY
+        terminalPositionKEY
+        appearanceKEY
+        appearanceNumber
+        appearanceType
+        PoleSpecs
+        ConnectionType
     End Enum
 
     Protected m_DbFields As Unique.Utilities.DBFieldCollection

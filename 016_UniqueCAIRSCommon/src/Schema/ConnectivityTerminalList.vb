@@ -24,6 +24,10 @@ Partial Public Class View
 			TerminalGUID
 
 			Terminal
+			' Columns of CrossTerminal the client's FacilitiesConnectivityControl names.
+			DisplayPath
+			DisplayPhysical
+			UserComment
 		End Enum
 
 #End Region
@@ -96,6 +100,10 @@ Partial Public Class View
 					Fields.TerminalGUID.ToString, GetType(Guid), Terminal.GUIDRelationship(), , , True))
 			' The terminal's name (018 Connectivity lets the column be empty in its data sets).
 			m_DbFields.Add(New DBField(objTerminal.TableName, objTerminal.Fn(Terminal.Fields.Terminal_Name), Fields.Terminal.ToString, GetType(String)))
+			' Named by the client's FacilitiesConnectivityControl: the terminal entry's display columns (CrossTerminal's).
+			m_DbFields.Add(New DBField(objCrossTerminal.TableName, objCrossTerminal.Fn(CrossTerminal.Fields.DisplayPath), Fields.DisplayPath.ToString, GetType(String)))
+			m_DbFields.Add(New DBField(objCrossTerminal.TableName, objCrossTerminal.Fn(CrossTerminal.Fields.DisplayPhysical), Fields.DisplayPhysical.ToString, GetType(String)))
+			m_DbFields.Add(New DBField(objCrossTerminal.TableName, objCrossTerminal.Fn(CrossTerminal.Fields.UserComment), Fields.UserComment.ToString, GetType(String)))
 
 			Return m_DbFields
 

@@ -39,6 +39,44 @@ Namespace Schema
 		    ' Columns the client's set management (FrmConfSetDetailsNew connectivity path) names; nullable, session-8 ruling; ConnectivityPathList selects them.
 		    EntityLevel
 		    ProductName
+		    ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling; ConnectivityPathList selects them.
+		    Reference
+		    RowId
+		    RowKEY
+		    SourceConnectGuid
+		    SourcePath
+		    SourcePhysicalName
+		    SourceBuildingDisplayName
+		    SourceTerminalName
+		    SourceTerminalType
+		    SourceConnectFrame
+		    SourceConnectRow
+		    SourceMedium
+		    SourceBay
+		    SourceUnit
+		    SourceUserComment
+		    DestinationConnectionNumber
+		    DestinationPhysicalName
+		    DestinationBuildingDisplay
+		    DestinationConnectFrame
+		    DestinationConnectRow
+		    DestinationMedium
+		    DestinationUserComment
+		    connectionNumber
+		    inTerminal
+		    inFrame
+		    buildingNumber
+		    frameType
+		    terminationDate
+		    terminalTypeKEY
+		    terminalUsageKEY
+		    terminalAppearanceKEY
+		    terminalPositionKEY
+		    appearanceKEY
+		    appearanceNumber
+		    appearanceType
+		    PoleSpecs
+		    ConnectionType
 		End Enum
 
 #End Region
@@ -97,6 +135,44 @@ Namespace Schema
             ' Columns the client's set management (FrmConfSetDetailsNew connectivity path) names; nullable, session-8 ruling; ConnectivityPathList selects them.
             m_DbFields.Add(New DBField(TableName, Fields.EntityLevel.ToString, False, GetType(Int16), p_fieldDescription:="The Entity Level of the cross path (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.ProductName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The Product Name of the cross path (named by the client's set management)."))
+            ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling; ConnectivityPathList selects them.
+            m_DbFields.Add(New DBField(TableName, Fields.Reference.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The reference of the path entry (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.RowId.ToString, False, GetType(Int32), p_fieldDescription:="The row number of the path entry in its terminal (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.RowKEY.ToString, False, GetType(Guid), p_fieldDescription:="The key of the path entry row, renewed whenever its in-side data is cleared (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceConnectGuid.ToString, False, GetType(Guid), p_fieldDescription:="The source connection of the path entry (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourcePath.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The source path (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourcePhysicalName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The source physical name (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceBuildingDisplayName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The source building shown (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceTerminalName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The source terminal name (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceTerminalType.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The source terminal type (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceConnectFrame.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The source frame (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceConnectRow.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The source row (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceMedium.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The source medium (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceBay.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The source bay (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceUnit.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The source unit (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.SourceUserComment.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The user comment on the source side (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationConnectionNumber.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The destination connection number (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationPhysicalName.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The destination physical name (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationBuildingDisplay.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The destination building shown (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationConnectFrame.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The destination frame (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationConnectRow.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The destination row (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationMedium.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The destination medium (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.DestinationUserComment.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The user comment on the destination side (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.connectionNumber.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The connection (pair) number of the in-side appearance (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.inTerminal.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The in-side terminal number (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.inFrame.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The in-side frame number (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.buildingNumber.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The in-side building number (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.frameType.ToString, False, GetType(Guid), p_fieldDescription:="The in-side terminal appearance (frame type) (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.terminationDate.ToString, False, GetType(Date), p_fieldDescription:="The in-side termination date (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.terminalTypeKEY.ToString, False, GetType(Guid), p_fieldDescription:="The terminal type of the in-side appearance (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.terminalUsageKEY.ToString, False, GetType(Guid), p_fieldDescription:="The path key of the chosen terminal appearance usage (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.terminalAppearanceKEY.ToString, False, GetType(Guid), p_fieldDescription:="The chosen terminal appearance (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.terminalPositionKEY.ToString, False, GetType(Guid), p_fieldDescription:="The chosen terminal position (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.appearanceKEY.ToString, False, GetType(Guid), p_fieldDescription:="The chosen appearance (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.appearanceNumber.ToString, False, GetType(Int32), p_fieldDescription:="The number of the chosen appearance (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.appearanceType.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The type of the chosen appearance (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.PoleSpecs.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The pole specifications of the path entry (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.ConnectionType.ToString, False, GetType(Guid), p_fieldDescription:="The connection type (the in path, when the connection type includes the group in its name) (named by the client's connectivity control)."))
             Return m_DbFields
         End Function
 

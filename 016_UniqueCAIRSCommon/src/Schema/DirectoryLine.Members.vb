@@ -14,6 +14,7 @@ Namespace Schema
             Classified = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Classified
             Temporary = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Temporary
             Alternate = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Alternate
+            FrozenCopy = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.FrozenCopy
         End Enum
         ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
         Public Function Fld(ByVal whichField As DirectoryLine.Fields) As DBField

@@ -41,6 +41,8 @@ Public Class DirectoryLineListings
         m_DbFields.Add(New DBField(TableName, Fields.Published.ToString, True, GetType(Byte), 0, DbFieldDefault.Assign, Nothing, Nothing, Nothing, Nothing, False, DirectoryLine.PublishStatusDropDown()))
         m_DbFields.Add(New DBField(TableName, Fields.Room.ToString, False, GetType(System.String), 25))
 
+        ' Named by the client's FrmDirectoryLineListings (the set a listing belongs to); nullable, session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.Set_Main_Guid.ToString, False, GetType(Guid), p_fieldDescription:="The Set Main Guid of the directory line listing (named by the client's set management)."))
         Return m_DbFields
     End Function
 
@@ -110,6 +112,8 @@ Public Class DirectoryLineListings
         Job_Description
         Published
         Room
+        ' Named by the client's FrmDirectoryLineListings (the set a listing belongs to); nullable, session-8 ruling.
+        Set_Main_Guid
     End Enum
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Return Fn(WhichField, True) & "=" & Value

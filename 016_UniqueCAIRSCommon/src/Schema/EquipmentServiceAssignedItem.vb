@@ -43,6 +43,8 @@ Partial Public Class EquipmentServiceAssignedItem
         IsPriced
         LastBillingDate
         PackageOrder
+        Priority
+        ProratedCost
     End Enum
 
 #Region "Rename Change Management"
@@ -120,6 +122,8 @@ Partial Public Class EquipmentServiceAssignedItem
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.IsPriced.ToString, False, GetType(Boolean), , , , , , "Whether the item has been priced."))
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.LastBillingDate.ToString, False, GetType(Date), , , , , , "The date the item was last billed."))
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.PackageOrder.ToString, False, GetType(Integer), , , , , , "The order of the item in its package."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.Priority.ToString, False, GetType(Integer), , , , , , "The item's priority among the items of its assignment."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.ProratedCost.ToString, False, GetType(Decimal), , , , , , "The prorated recurring cost of the item for its partial first period."))
         Return m_DbFields
     End Function
 

@@ -166,6 +166,8 @@ Namespace Schema
             Restrict_by_Total_Quantity = 1
             Manage_Total_Quantity = 2
             [Shared] = 3
+            ''' <summary>No policy chosen yet (a new assigned item starts with it; the next free value).</summary>
+            Empty = 4
         End Enum
 
         ''' <summary>

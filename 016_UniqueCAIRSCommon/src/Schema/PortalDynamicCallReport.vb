@@ -332,6 +332,8 @@ Namespace Schema
                 Billed
                 Date_Called
                 Bill_To_Date
+                ' The alias of the record count 018's CallRecordArchiveList selects (COUNT(...) AS [TotalCount]); not a view column.
+                TotalCount
 
             End Enum
 

@@ -486,6 +486,8 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
     First_Cost
     Other_Period
     Other_Cost
+    ' The date a rate takes effect; 018's UCE_Rates DAO sorts by it. Nullable, session-8 ruling.
+    EffectiveFromDate
   End Enum
 
   Public Shared TblName As String = "UCE_Rates"
@@ -523,6 +525,7 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
     m_DbFields.Add(New DBField(TableName, Fields.First_Cost.ToString, True, GetType(Single), 0, DbFieldDefault.NonNullable, Nothing, Nothing, Nothing, "Cost of first period.", False, Nothing, False, Nothing, Nothing))
     m_DbFields.Add(New DBField(TableName, Fields.Other_Period.ToString, True, GetType(Integer), 0, DbFieldDefault.NonNullable, Nothing, Nothing, Nothing, "Subsequent periods of call to be priced, in seconds.", False, Nothing, False, Nothing, Nothing))
     m_DbFields.Add(New DBField(TableName, Fields.Other_Cost.ToString, True, GetType(Single), 0, DbFieldDefault.NonNullable, Nothing, Nothing, Nothing, "Cost of subsequent periods.", False, Nothing, False, Nothing, Nothing))
+    m_DbFields.Add(New DBField(TableName, Fields.EffectiveFromDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.AllowNull, Nothing, Nothing, Nothing, "The date the rate takes effect.", False, Nothing, False, Nothing, Nothing))
 
     Return m_DbFields
   End Function

@@ -206,6 +206,12 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Row_Number.ToString, False, GetType(Int16), p_fieldDescription:="Provides information about the Terminal - Row."))
             m_DbFields.Add(New DBField(TableName, Fields.Block_Number.ToString, False, GetType(Int16), p_fieldDescription:="Provides information about the Terminal - Block."))
             m_DbFields.Add(New DBField(TableName, Fields.Pin_Number.ToString, False, GetType(Int16), p_fieldDescription:="Provides information about the Terminal - Pin."))
+            ' Columns the client's FacilitiesConnectivityControl reads from the path dropdown rows; nullable, session-8 ruling; TerminalAppearanceList selects them.
+            m_DbFields.Add(New DBField(TableName, Fields.terminalAppearanceKEY.ToString, False, GetType(Guid), p_fieldDescription:="The terminal appearance of the multiple (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.terminalPosition.ToString, False, GetType(String), 100, p_fieldDescription:="The terminal position of the multiple (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.appearanceKEY.ToString, False, GetType(Guid), p_fieldDescription:="The appearance of the multiple (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.appearanceNumber.ToString, False, GetType(Int32), p_fieldDescription:="The appearance number of the multiple (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.ValueVALUE.ToString, False, GetType(String), 100, p_fieldDescription:="The appearance type text of the multiple (named by the client's connectivity control)."))
 
             Return m_DbFields
         End Function
@@ -320,6 +326,12 @@ Namespace Schema
             ConnectionPath
             Terminal
             InFrameGUID
+            ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling.
+            terminalAppearanceKEY
+            terminalPosition
+            appearanceKEY
+            appearanceNumber
+            ValueVALUE
         End Enum
     End Class
 

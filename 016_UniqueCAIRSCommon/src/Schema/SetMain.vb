@@ -192,6 +192,12 @@ Partial Public Class SetMain
         m_DbFields.Add(New DBField(TableName, Fields.MemberEWSD_ControllerNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Member EWSD Controller Number of the set (named by the client's set management)."))
         m_DbFields.Add(New DBField(TableName, Fields.CxgrpLicence.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Cxgrp Licence of the set (named by the client's set management)."))
         m_DbFields.Add(New DBField(TableName, Fields.RaxLicence.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Rax Licence of the set (named by the client's set management)."))
+        ' Set attributes the switch reports, named by the client's ConfiguredSetImport (via SwitchSyncSetDeviceList); nullable, session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.FAC.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The FAC of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.UserProfileClassOfService.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The User Profile Class Of Service of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.CRV.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The CRV of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SWVER.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The SWVER of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SYSVER.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The SYSVER of the set (named by the client's set management)."))
         Return m_DbFields
     End Function
 
@@ -1281,6 +1287,12 @@ Partial Public Class SetMain
         MemberEWSD_ControllerNumber
         CxgrpLicence
         RaxLicence
+        ' Set attributes the switch reports, named by the client's ConfiguredSetImport (via SwitchSyncSetDeviceList); nullable, session-8 ruling.
+        FAC
+        UserProfileClassOfService
+        CRV
+        SWVER
+        SYSVER
     End Enum
 End Class
 

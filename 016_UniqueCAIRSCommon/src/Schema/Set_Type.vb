@@ -66,6 +66,10 @@ Partial Public Class SetType
         ' The custom dropdown below offers only rows where Hidden is False.
         m_DbFields.Add(New DBField(TableName, Fields.Hidden.ToString, True, GetType(Boolean), , Unique.Utilities.DbFieldDefault.UserDefined, , , , "Indicates whether or not the set type is hidden in Standard Set Type pick list.  This is a useful way to eliminate selections that the customer does not use."))
         m_DbFields.Add(New DBField(TableName, Fields.NumberOfLines.ToString, False, GetType(Byte), 0, DbFieldDefault.UserDefined, , , , "Number of lines of the set type (018 switch sync skips the speed-dial check for a set type with none)."))
+        ' Set type settings named by the client's clsSetTypeDefinition (a new set type starts with 0); nullable, session-8 ruling.
+        m_DbFields.Add(New DBField(TableName, Fields.SuppressOperatingSystemRestart.ToString, False, GetType(Boolean), p_fieldDescription:="The Suppress Operating System Restart of the set type (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.OperatingSystemByte.ToString, False, GetType(Byte), p_fieldDescription:="The Operating System Byte of the set type (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SupervisorPassword.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Supervisor Password of the set type (named by the client's set management)."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -187,6 +191,10 @@ Partial Public Class SetType
         Total_Expansion_Groups
         Hidden
         NumberOfLines
+        ' Set type settings named by the client's clsSetTypeDefinition (a new set type starts with 0); nullable, session-8 ruling.
+        SuppressOperatingSystemRestart
+        OperatingSystemByte
+        SupervisorPassword
     End Enum
 
     ''' <summary>
@@ -279,6 +287,8 @@ Partial Public Class SetType
         Carpet = 49
         CalledAppearance = 50
         BCS = 51
+        ' Set category of the speed dial group sets (018 SpeedDialGroupManagement lists them); the next free value.
+        SPEED_DIAL_GROUP = 52
     End Enum
 
     ''' <summary>

@@ -138,6 +138,9 @@ Namespace Schema
             ''' </summary>
             ''' <remarks></remarks>
             NameGuid
+            ' The key column (ValueKEY) of the class of restriction drop-down table, as SwitchClassOfService.Fields.ValueKey
+            ' (named by the client's CosCosNameCorCorNameSynchronization); not a column of this table.
+            ValueKey
         End Enum
 
         ''' <summary>

@@ -28,6 +28,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(Guid),,, Switch.SwitchGUIDRelationship,, DBField.SqlAggregateType.None, "Identifies the Switch."))
             ' Hunt group names are limited to 35 characters.
             m_DbFields.Add(New DBField(TableName, Fields.Hunt_Group_Name.ToString, True, GetType(String), 35,,,, DBField.SqlAggregateType.None, "Provides the Hunt Group Name for the selected Hunt Group."))
+            m_DbFields.Add(New DBField(TableName, Fields.ARS_Code.ToString, False, GetType(String), 35,,,, DBField.SqlAggregateType.None, "Provides the ARS code of the Hunt Group."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -81,6 +82,8 @@ Namespace Schema
             GUID
             SwitchGUID
             Hunt_Group_Name
+            ' The hunt group's ARS code; 018's hunt group member sync finds a group by it. Nullable, session-8 ruling.
+            ARS_Code
         End Enum
         ''' <summary>
         ''' The relationship key is GUID and its shown text is Hunt_Group_Name. The member table and

@@ -17,6 +17,8 @@ Namespace Schema
             StartDate
             PrecursorGUID
             RequestKey
+            ' The end of a scheduled request (named by the client's FrmRequestSchedule, which lets the user set it); nullable, session-8 ruling.
+            EndDate
         End Enum
     End Class
 End Namespace

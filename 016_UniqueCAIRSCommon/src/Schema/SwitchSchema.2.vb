@@ -50,6 +50,8 @@ Namespace Schema
             ' to this table's own GUID.
             m_DbFields.Add(New DBField(TableName, SwitchRequest.Fields.PrecursorGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.UserSuppliedNotDefaulted, GUIDRelationship(), , , "Identifies the Precursor."))
             m_DbFields.Add(New DBField(TableName, SwitchRequest.Fields.RequestKey.ToString, False, GetType(System.Data.SqlTypes.SqlBinary), 0, DbFieldDefault.UserSuppliedNotDefaulted, Nothing, , , "Provides Information about the Request Key for the Switch Request."))
+            ' The end of a scheduled request (named by the client's FrmRequestSchedule, which lets the user set it); nullable, session-8 ruling.
+            m_DbFields.Add(New DBField(TableName, Fields.EndDate.ToString, False, GetType(Date), p_fieldDescription:="The End Date of the switch request (named by the client's set management)."))
             Return m_DbFields
         End Function
 

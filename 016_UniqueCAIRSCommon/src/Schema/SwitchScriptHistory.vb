@@ -82,6 +82,8 @@ Namespace Schema
         Warning_Message
         Error_Message
         Notification_Message
+        ' The request's end (SwitchRequest.EndDate), named by the client's FrmRequestSchedule.
+        End_Date
       End Enum
 
       Private m_DbFields As DBFieldCollection
@@ -121,6 +123,7 @@ Namespace Schema
         db.Add(qsch.SwitchRequestReturnValue(SwitchRequestReturnValue.Fields.NotificationMessage), Fields.Notification_Message.ToString())
         db.Add(qsch.SwitchRequestReturnValue(SwitchRequestReturnValue.Fields.WarningMessage), Fields.Warning_Message.ToString())
         db.Add(qsch.SwitchRequestReturnValue(SwitchRequestReturnValue.Fields.ErrorMesssage), Fields.Error_Message.ToString())
+        db.Add(qsch.SwitchRequest(SwitchRequest.Fields.EndDate), Fields.End_Date.ToString())
 
         Return db
 

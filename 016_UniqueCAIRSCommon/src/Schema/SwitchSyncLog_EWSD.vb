@@ -61,6 +61,7 @@ Namespace Schema
             m_DBFields.Add(New DBField(Me.TableName, Fields.SyncProjectGUID.ToString, required:=False, p_dataType:=GetType(Guid), p_fieldDescription:="The data sync project this log member is related to"))
             m_DBFields.Add(New DBField(Me.TableName, Fields.Sync_Parameters.ToString, required:=False, p_dataType:=GetType(String), p_fieldDescription:="Optional parameter sent to Switch."))
             m_DBFields.Add(New DBField(Me.TableName, Fields.KeepDays.ToString, False, GetType(Integer), , , , , , "The number of days the log row is kept."))
+            m_DBFields.Add(New DBField(Me.TableName, Fields.IsMLNReport.ToString, False, GetType(Integer), , , , , , "1 when the log row is an MLN report, otherwise 0."))
             Return m_DBFields
         End Function
 
@@ -109,6 +110,8 @@ Namespace Schema
             SyncProjectGUID = 10
             Sync_Parameters = 11
             KeepDays
+            ' 1 for an MLN report row, 0 otherwise; 018's SwitchSyncLog_EWSD DAO defaults it to 0 and filters by it. Session-8 ruling.
+            IsMLNReport
         End Enum
 
 

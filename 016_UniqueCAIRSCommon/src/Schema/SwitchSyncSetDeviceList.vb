@@ -42,6 +42,12 @@ Namespace Schema
         Intercom_Address
         CXGRP
         RAX
+          ' Columns of SetMain the client's ConfiguredSetImport names.
+          FAC
+          UserProfileClassOfService
+          CRV
+          SWVER
+          SYSVER
       End Enum
 
       Public Sub New()

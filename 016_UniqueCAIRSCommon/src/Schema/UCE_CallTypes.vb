@@ -34,6 +34,10 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
             .Add(New Unique.Utilities.DBField(TableName, Fields.Do_Not_Bill.ToString(), False, GetType(Boolean), , DbFieldDefault.Zero,
                 p_fieldDescription:="Determines whether or not a call type is billed."))
 
+            ' Named by 018's UCE_CallTypes DAO, which lists the call types hidden from customers (False). Nullable, session-8 ruling.
+            .Add(New Unique.Utilities.DBField(TableName, Fields._Customer_Visibility.ToString(), False, GetType(Boolean), , DbFieldDefault.AllowNull,
+                p_fieldDescription:="Determines whether or not a call type is visible to customers."))
+
         End With
 
         Return m_DbFields
@@ -169,6 +173,7 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         Pricing
         CallTypeAutoBill
         UCE_CallTypesID
+        _Customer_Visibility
     End Enum
 End Class
 End Namespace

@@ -48,6 +48,8 @@ Partial Public Class View
 			m_DbFields.Add(New DBField(cp.TableName, cp.Fn(CrossPath.Fields.CrossConnectGUID, False), Fields.CrossConnectGUID.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 			m_DbFields.Add(New DBField(t.ViewName, t.Fn(TerminalAppearanceList.Fields.Working), Fields.Working.ToString(), GetType(Boolean), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 			m_DbFields.Add(New DBField(t.ViewName, t.Fn(TerminalAppearanceList.Fields.Reserved), Fields.Reserved.ToString(), GetType(Boolean), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
+			' The position the client's connectivity control reads from the path dropdown rows.
+			m_DbFields.Add(New DBField(t.ViewName, t.Fn(TerminalAppearanceList.Fields.terminalPosition), Fields.terminalPosition.ToString(), GetType(String), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 			Return m_DbFields
 
 		End Function

@@ -53,6 +53,12 @@ Partial Public Class View
 			m_DbFields.Add(New DBField(ICGM.TableName, ICGM.Fn(IntercomGroupMember.Fields.Intercom_Address), Fields.Intercom_Address.ToString, GetType(Byte)))
 			m_DbFields.Add(New DBField(DirLineProps.TableName, DirLineProps.Fn(DirectoryLineProperties.Fields.CXGRP), Fields.CXGRP.ToString, GetType(String)))
 			m_DbFields.Add(New DBField(DirLineProps.TableName, DirLineProps.Fn(DirectoryLineProperties.Fields.RAX), Fields.RAX.ToString, GetType(Int32)))
+			' Set attributes the switch reports, named by the client's ConfiguredSetImport.
+			m_DbFields.Add(New DBField(setMain.TableName, setMain.Fn(SetMain.Fields.FAC), Fields.FAC.ToString, GetType(String)))
+			m_DbFields.Add(New DBField(setMain.TableName, setMain.Fn(SetMain.Fields.UserProfileClassOfService), Fields.UserProfileClassOfService.ToString, GetType(String)))
+			m_DbFields.Add(New DBField(setMain.TableName, setMain.Fn(SetMain.Fields.CRV), Fields.CRV.ToString, GetType(String)))
+			m_DbFields.Add(New DBField(setMain.TableName, setMain.Fn(SetMain.Fields.SWVER), Fields.SWVER.ToString, GetType(String)))
+			m_DbFields.Add(New DBField(setMain.TableName, setMain.Fn(SetMain.Fields.SYSVER), Fields.SYSVER.ToString, GetType(String)))
 
 			Return m_DbFields
 		End Function

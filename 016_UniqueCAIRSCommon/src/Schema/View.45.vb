@@ -145,6 +145,8 @@ Namespace Schema
                 ItemSelected
                 cmbItemSelected
                 InvPolicy_Item
+                ''' <summary>The assigned table's ProratedCost column (it comes in with the table's columns).</summary>
+                ProratedCost
             End Enum
 
             ''' <summary>

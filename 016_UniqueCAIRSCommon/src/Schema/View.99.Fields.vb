@@ -32,6 +32,15 @@ Namespace Schema
                 PairOrder
                 ConnSeqOrder
                 RelSeqOrder
+                ' Columns of ConnectionMultiple the client's FacilitiesConnectivityControl names.
+                terminalAppearanceKEY
+                terminalPosition
+                appearanceKEY
+                appearanceNumber
+                ValueVALUE
+                ' Not a view column: the key column the path dropdown gives its rows (the client's
+                ' FacilitiesConnectivityControl reads it by this name).
+                ValueKEY
             End Enum
         End Class
     End Class

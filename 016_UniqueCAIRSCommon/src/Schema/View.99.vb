@@ -202,6 +202,12 @@ Namespace Schema
                 m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.PairOrder.ToString, GetType(Int32)))
                 m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.ConnSeqOrder.ToString, GetType(Int32)))
                 m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", TerminalAppearanceList.Fields.RelSeqOrder.ToString, GetType(Int32)))
+                ' Named by the client's FacilitiesConnectivityControl (ConnectionMultiple's).
+                m_DbFields.Add(New DBField(schConnectionMultiple.TableName, schConnectionMultiple.Fn(ConnectionMultiple.Fields.terminalAppearanceKEY), TerminalAppearanceList.Fields.terminalAppearanceKEY.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(schConnectionMultiple.TableName, schConnectionMultiple.Fn(ConnectionMultiple.Fields.terminalPosition), TerminalAppearanceList.Fields.terminalPosition.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(schConnectionMultiple.TableName, schConnectionMultiple.Fn(ConnectionMultiple.Fields.appearanceKEY), TerminalAppearanceList.Fields.appearanceKEY.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(schConnectionMultiple.TableName, schConnectionMultiple.Fn(ConnectionMultiple.Fields.appearanceNumber), TerminalAppearanceList.Fields.appearanceNumber.ToString, GetType(Int32)))
+                m_DbFields.Add(New DBField(schConnectionMultiple.TableName, schConnectionMultiple.Fn(ConnectionMultiple.Fields.ValueVALUE), TerminalAppearanceList.Fields.ValueVALUE.ToString, GetType(String)))
 
                 Return m_DbFields
             End Function

@@ -62,6 +62,7 @@ Namespace Schema
                 m_DbFields.Add(New DBField(hist.ViewName, hist.Fn(View.SwitchScriptHistory.Fields.Notification_Message), Fields.Notification_Message.ToString, GetType(System.String)))
                 m_DbFields.Add(New DBField(hist.ViewName, hist.Fn(View.SwitchScriptHistory.Fields.Warning_Message), Fields.Warning_Message.ToString, GetType(System.String)))
                 m_DbFields.Add(New DBField(hist.ViewName, hist.Fn(View.SwitchScriptHistory.Fields.Error_Message), Fields.Error_Message.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(hist.ViewName, hist.Fn(View.SwitchScriptHistory.Fields.End_Date), Fields.EndDate.ToString, GetType(System.DateTime)))
 
                 Return m_DbFields
             End Function
@@ -80,6 +81,8 @@ Namespace Schema
                 Notification_Message
                 Warning_Message
                 Error_Message
+                ' The request's end (SwitchScriptHistory.End_Date), named by the client's FrmRequestSchedule.
+                EndDate
             End Enum
 
             Public ReadOnly Property ViewFieldItem(whichField As View.SetMainScriptHistory.Fields) As DBField

@@ -371,6 +371,24 @@ Namespace Schema
 			Invoiced = 9
 			' A work center of an order that is not the active one (the DTO's Not_Active, 6).
 			[ReadOnly] = 6
+			' The client's order and work-center states (clsWorkOrder, clsWorkCenter, frm_WorkOrderDetail):
+			' where the DTO enum has the state its value is taken, the others take the next free values.
+			OnHold = 2
+			Cancelled = 4
+			Completed = 5
+			NotActive = 6
+			SentBack = 7
+			Created = 8
+			Active = 10
+			Started = 11
+			Skipped = 12
+			Pending = 13
+			Future = 14
+			NotStarted = 15
+			Draft = 16
+			' A center may be removed only while it is active or not active (frm_WorkOrderDetail.5).
+			WorkCenterIsActive = Active
+			WorkCenterIsNotActive = NotActive
 		End Enum
 
 		Public Shared Function DropdownManagerForCurrentStatus() As DBField.DropdownManagerClass

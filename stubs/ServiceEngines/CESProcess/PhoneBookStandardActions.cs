@@ -16,5 +16,15 @@ namespace Unique.Framework.PhoneBook
         {
             p_modelState.Exception = new UniqueException("The directory transfer manager is not part of this build.");
         }
+
+        /// <summary>
+        /// Stand-in for transferring one saved directory line, AS5300 or Cisco phone to the phone book
+        /// (018 DAO_PhoneBook's updates): sets the model state's exception to say that the directory
+        /// transfer manager is not part of this build.
+        /// </summary>
+        public static void SyncSingleToDirectory(ModelState p_modelState)
+        {
+            p_modelState.Exception = new UniqueException("The directory transfer manager is not part of this build.");
+        }
     }
 }

@@ -112,7 +112,7 @@ Public Class EquipmentBindingManager
             End If
 
             ' We want empty instead of either of the preloaded types.
-            itemAssignedHelper.Values.ReturnPolicy = EquipmentServiceMain.ReturnPolicy.Empty
+            itemAssignedHelper.Values.ReturnPolicy = Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy.Empty
             itemAssignedHelper.Values.InventoryPolicy = EquipmentServiceType.InventoryPolicy.Empty
 
             ' FrmMain is optional. Without it, site and work order stay unset on the new row.
@@ -150,27 +150,27 @@ Public Class EquipmentBindingManager
         ' Column names come from the schema. The first matching Case wins, and columns not listed
         ' here only get the required-field check below.
         Select Case e.ColumnName
-            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostType)
+            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID)
                 EquipmentBindingManager_AfterTargetCellUpdate_UpdateEquipmentType(listHelper, e, True)
-            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostGUID)
+            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID)
                 listHelper.Values.BillableCostGUID = GuidHelper.ObjectToGuid(e.NewValue)
                 ' Equipment name and part name edits share the same follow-up: type, costs and
                 ' serial are refreshed from the selected dropdown row.
                 EquipmentBindingManager_AfterTargetCellUpdate_AfterEquipmentNameUpdate(listHelper, e)
-            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_PartName)
+            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID)
                 listHelper.Values.PartNameGUID = GuidHelper.ObjectToGuid(e.NewValue)
                 EquipmentBindingManager_AfterTargetCellUpdate_AfterEquipmentNameUpdate(listHelper, e)
             Case listHelper.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.Quantity)
                 ' A quantity that cannot be read as a decimal is treated as 1. For example, a
                 ' cleared cell with unit cost 10 gives a total of 10.
                 UpdateCostsForNewQuantity(listHelper.Values, ConvHelper.TryDecimal(e.NewValue, 1))
-            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_OneTimeCost)
+            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.One_Time_Cost)
                 UpdateRelatedFieldsForNewOneTimeCost(listHelper.Values, ConvHelper.TryDecimal(e.NewValue))
-            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_RecurringCost)
+            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.Recurring_Cost)
                 UpdateRelatedFieldsForNewRecurringCost(listHelper.Values, ConvHelper.TryDecimal(e.NewValue))
-            Case listHelper.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.BillableItemGUID)
+            Case listHelper.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
                 EquipmentBindingManager_AfterTargetCellUpdate_AfterSerialNumberUpdate(listHelper, e)
-            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_SiteGuid)
+            Case listHelper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.SiteGUID)
                 EquipmentBindingManager_AfterTargetCellUpdate_AfterSiteGuidUpdate(listHelper, e)
         End Select
 
@@ -365,7 +365,7 @@ Public Class EquipmentBindingManager
             Dim schDrop As New Unique.CAIRS.Common.Schema.Utility.DropdownTableStandard
             Dim dtDrop As DataTable = Unique.CAIRS.Common.Schema.Helpers.Utility.GetDataTableFromSchema(schDrop)
             schDrop.AddToTable(dtDrop, serialNumGuid, serialNumValue)
-            Dim serialColName As String = helperAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.BillableItemGUID)
+            Dim serialColName As String = helperAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
 
             Dim newArg As New UpdateTargetCellDropdownEventArgs(e.TargetRow, serialColName)
             newArg.DropdownData = dtDrop
@@ -379,7 +379,7 @@ Public Class EquipmentBindingManager
     ''' </summary>
     Private Sub EquipmentBindingManager_AfterTargetCellUpdate_UpdateEquipmentType(ByVal helper As BillableItemAssignedList, ByVal e As TargetCellUpdatedEventArgs, ByVal blankRelatedFields As Boolean)
         ' Equipment Type selected, Update values, Update Equipment Name, Part Name, Serial Numbers, Costs
-        Dim dtDrop As DataTable = DsData.Tables(Unique.CAIRS.Common.Display.Properties.DropDownTableName(helper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostType)))
+        Dim dtDrop As DataTable = DsData.Tables(Unique.CAIRS.Common.Display.Properties.DropDownTableName(helper.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID)))
         Dim billCostTypeGuid As Guid = helper.Values.BillableCostTypeGUID
         ' Need to see if if this selection is a service type
         helper.Values.IsServiceType = GetIsServiceType(billCostTypeGuid, dtDrop)
@@ -412,14 +412,14 @@ Public Class EquipmentBindingManager
         ' What invokes this command
         Dim cmdDropdown As New UpdateSpecialDropdownCommand(targetRow, "equipment name and part name")
         ' Set the InFocus indicator so it will not lock the screen till the data is loaded from the server
-        SetLoadingIndicatorInTargetDropdownForCell(targetRow, helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_PartName))
-        SetLoadingIndicatorInTargetDropdownForCell(targetRow, helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostGUID))
+        SetLoadingIndicatorInTargetDropdownForCell(targetRow, helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID))
+        SetLoadingIndicatorInTargetDropdownForCell(targetRow, helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID))
 
         ' The handler is attached before the command runs so its completion cannot be missed. Each
         ' AfterLoad handler detaches itself, so it fires once per command.
         AddHandler cmdDropdown.AsyncCommandEnded, AddressOf UpdateDropdownEquipmentNameAndPartName_AfterLoad
-        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostType), helpAssigned.Values.BillableCostTypeGUID)
-        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_SiteGuid), helpAssigned.Values.SiteGUID)
+        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID), helpAssigned.Values.BillableCostTypeGUID)
+        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.SiteGUID), helpAssigned.Values.SiteGUID)
 
         '2015-03-09 ... this makes it more robust and stops double instantiation between models
         cmdDropdown.AddFieldAndValue("BilledAssignment_UseNewDropdown", True)
@@ -438,8 +438,8 @@ Public Class EquipmentBindingManager
 
         Dim listAdditional As New EquipmentServiceItemAssignedList
         Dim rowCommand As UpdateSpecialDropdownCommand = DirectCast(e.TransferCommand, UpdateSpecialDropdownCommand)
-        UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(rowCommand, listAdditional.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_PartName))
-        UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(rowCommand, listAdditional.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostGUID))
+        UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(rowCommand, listAdditional.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID))
+        UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(rowCommand, listAdditional.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID))
     End Sub
 
     Private Sub UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(ByVal rowCommand As UpdateSpecialDropdownCommand, ByVal fnToUpdate As String)
@@ -485,11 +485,11 @@ Public Class EquipmentBindingManager
         ' What invokes this command
         Dim cmdDropdown As New UpdateSpecialDropdownCommand(targetRow, "equipment service item ID")
         ' Set the InFocus indicator so it will not lock the screen till the data is loaded from the server
-        SetLoadingIndicatorInTargetDropdownForCell(targetRow, helpAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.BillableItemGUID))
+        SetLoadingIndicatorInTargetDropdownForCell(targetRow, helpAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID))
         AddHandler cmdDropdown.AsyncCommandEnded, AddressOf UpdateDropdownSerialNumber_AfterLoad
-        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostType), helpAssigned.Values.BillableCostTypeGUID)
-        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_PartName), helpAssigned.Values.BillableCostGUID)
-        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_SiteGuid), helpAssigned.Values.SiteGUID)
+        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID), helpAssigned.Values.BillableCostTypeGUID)
+        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID), helpAssigned.Values.BillableCostGUID)
+        cmdDropdown.AddFieldAndValue(helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.SiteGUID), helpAssigned.Values.SiteGUID)
 
         ' Keep track of the last values used in the serial number dropdown cache
         m_lastEquipGuid = helpAssigned.Values.BillableCostGUID
@@ -509,7 +509,7 @@ Public Class EquipmentBindingManager
         Dim rowCommand As UpdateSpecialDropdownCommand = DirectCast(e.TransferCommand, UpdateSpecialDropdownCommand)
         ' The serial column is updated with the same cell-level routine as the name and part
         ' columns.
-        UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(rowCommand, listAdditional.Fn(EquipmentServiceAssignedItem.Fields.BillableItemGUID))
+        UpdateDropdownEquipmentNameAndPartName_AfterLoad_DoUpdate(rowCommand, listAdditional.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID))
     End Sub
 
 #End Region
@@ -524,34 +524,34 @@ Public Class EquipmentBindingManager
         Dim helpAssigned As BillableItemAssignedList = GetListHelperForTargetRow(e.TargetRow)
 
         Select Case e.ColumnName
-            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_PartName), _
-                 helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_BillableCostGUID)
+            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID), _
+                 helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID)
                 ' Equipment name and/or Part name selected, Update Part Name, Serial Numbers, Costs
                 ' Only update this if the dropdown data is NOT preloaded
                 If Not isDropdownLoaded Then
                     UpdateDropdownEquipmentNameAndPartName(e.TargetRow, helpAssigned)
                 End If
 
-            Case helpAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.BillableItemGUID)
+            Case helpAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)
                 If NeedToUpdateSerialNumberDropdown(isDropdownLoaded, helpAssigned) Then
                     ' Update the serial number dropdown.
                     UpdateDropdownSerialNumber(e.TargetRow, helpAssigned)
                 End If
 
-            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_OneTimeCost)
+            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.One_Time_Cost)
                 ' One-time and recurring costs are editable only when the equipment type allows
                 ' cost adjustment. An unknown type counts as not allowed.
                 If Not helpAssigned.Values.AllowCostAdjustment Then
                     e.Cancel = True
                 End If
-            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_RecurringCost)
+            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.Recurring_Cost)
                 If Not helpAssigned.Values.AllowCostAdjustment Then
                     e.Cancel = True
                 End If
             ' Adjusted cost cells are never editable from the grid.
-            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_AdjustedOneTimeCost)
+            Case helpAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.Adjusted_One_Time_Cost)
                 e.Cancel = True
-            Case helpAssigned.SchemaRef.FnAdditional(EquipmentServiceItemAssignedList.AdditionalFields.BilledAssignment_AdjustedRecurringCost)
+            Case helpAssigned.SchemaRef.Fn(EquipmentServiceAssignedItem.Fields.Adjusted_Recurring_Cost)
                 e.Cancel = True
             Case Else
                 EquipmentBindingManager_BeforeTargetCellActivate_ManageOtherColumns(sender, e)
@@ -693,11 +693,11 @@ Public Class EquipmentBindingManager
     Private Function GetIsServiceType(ByVal billCostTypeGuid As Guid, ByVal dtDrop As DataTable) As Boolean
         ' Need to get the index of these columns as loop over all the rows in the drop down table
         Dim guidIndex As Integer = dtDrop.Columns("ValueKEY").Ordinal
-        Dim bitIndex As Integer = dtDrop.Columns(EquipmentServiceType.Fields.IsServiceOrItem.ToString()).Ordinal
+        Dim bitIndex As Integer = dtDrop.Columns(EquipmentServiceType.Fields.Is_Service_Type.ToString()).Ordinal
         ' Loop over all DropDown equipment type values until find the matching GUID
         For Each dr As DataRow In dtDrop.Rows
             If billCostTypeGuid = GuidHelper.ObjectToGuid(dr(guidIndex)) Then
-                Return ConvHelper.TryBoolean(dr(bitIndex))
+                Return ConvHelper.TryBoolean(dr(bitIndex), False)
             End If
         Next
 
@@ -711,11 +711,11 @@ Public Class EquipmentBindingManager
     Private Function GetAllowCostAdjustment(ByVal billCostTypeGuid As Guid, ByVal dtDrop As DataTable) As Boolean
         ' Need to get the index of these columns as loop over all the rows in the drop down table
         Dim guidIndex As Integer = dtDrop.Columns("ValueKEY").Ordinal
-        Dim bitIndex As Integer = dtDrop.Columns(EquipmentServiceType.Fields.AllowCostAdjustment.ToString()).Ordinal
+        Dim bitIndex As Integer = dtDrop.Columns(EquipmentServiceType.Fields.Allow_Cost_Adjustment.ToString()).Ordinal
         ' Loop over all DropDown equipment type values until find the matching GUID
         For Each dr As DataRow In dtDrop.Rows
             If billCostTypeGuid = GuidHelper.ObjectToGuid(dr(guidIndex)) Then
-                Return ConvHelper.TryBoolean(dr(bitIndex))
+                Return ConvHelper.TryBoolean(dr(bitIndex), False)
             End If
         Next
 

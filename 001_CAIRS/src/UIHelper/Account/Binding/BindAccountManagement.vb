@@ -788,14 +788,14 @@ Public Class BindAccountManagement
         End If
 
         'final check to be sure we should do our autofilling
-        If desiredChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.CallCharges Then
+        If desiredChargeType = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges Then
             If allowedChargeTypes.CallCharges Then Return desiredChargeType
         Else
             If allowedChargeTypes.OneTimeCharges AndAlso allowedChargeTypes.RecurringCharges Then Return desiredChargeType
             If allowedChargeTypes.OneTimeCharges Then
-                If desiredChargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.RecurringCharges Then Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.OneTimeCharges
+                If desiredChargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges Then Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges
             ElseIf allowedChargeTypes.RecurringCharges Then
-                If desiredChargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.OneTimeCharges Then Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.RecurringCharges
+                If desiredChargeType <> Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.One_Time_Charges Then Return Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Recurring_Charges
             End If
         End If
 

@@ -282,6 +282,15 @@ namespace Unique.CAIRS.Common.Actions
             AddActionClassIfMissing(lstActionClass, securityItem);
         }
         /// <summary>
+        /// Without a key type the class's list key on its basic interface is secured, as the
+        /// client's directory lists spell out for the same classes.
+        /// </summary>
+        public void AddActionItemKey(IActionClass actionClass, string categoryName)
+        {
+            AddActionItemKey(actionClass, categoryName, ActionTypes.ListKey, ActionInterfaceTypes.Basic_Actions);
+        }
+
+        /// <summary>
         /// Adds the action item key.
         /// </summary>
         /// <param name="actionClass">The action class.</param>

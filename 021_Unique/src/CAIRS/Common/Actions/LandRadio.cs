@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the LandRadio class
     /// </summary>
-    public class LandRadio : IActionClass
+    public class LandRadio : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -21,5 +21,11 @@ namespace Unique.DTO.Table.CrossConnect
 		/// </summary>
 		Dedicated = 6,
 		Undedicated = 7,
+		/// <summary>
+		/// Named by 001 FacilitiesConnectivityControl (a camera or diverse plant is detached, not
+		/// deleted, when it moves onto an existing service); the next free values.
+		/// </summary>
+		Camera = 8,
+		Diverse = 9,
 	}
 }

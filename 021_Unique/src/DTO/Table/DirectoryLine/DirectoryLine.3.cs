@@ -16,7 +16,9 @@ namespace Unique.DTO.Table.DirectoryLine
 		Non_Published = 1,
 		Classified = 2,
 		Temporary = 3,
-		Alternate = 4
+		Alternate = 4,
+		// Named by 001 FrmDirectoryLineListings (a new listing starts as a frozen copy); the next free value.
+		FrozenCopy = 5
 	}
 
 	/// <summary>

@@ -7,5 +7,10 @@ namespace Unique.DTO.Table.EquipmentServiceMain
 		/// </summary>
 		Never = 0,
 		Always = 1,
+		/// <summary>
+		/// No policy chosen yet (001 EquipmentBindingManager starts a new assigned item with it);
+		/// the next free value.
+		/// </summary>
+		Empty = 2,
 	}
 }

@@ -45,5 +45,18 @@ namespace Unique.DTO.Table.SetTypeButton
 		// (scripts written under the confirmation step); the next free values.
 		VirtualButton				= 31,
 		Confirmation				= 32,
+		// Named by 001 ctlButton (the colour of a panel button by its kind); the next free values.
+		AirTable = 33,
+		BlankCloseButton = 34,
+		MediaControlButton = 35,
+		BlankExtendButton = 36,
+		CloseButton = 37,
+		ExtendButton = 38,
+		RouterButton = 39,
+		RouterLeverCloseButton = 40,
+		RouterLeverExtendButton = 41,
+		SwitchMachineButton = 42,
+		SwitchMachineLeverCloseButton = 43,
+		SwitchMachineLeverExtendedButton = 44,
 	}
 }

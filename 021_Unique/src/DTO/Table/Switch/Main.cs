@@ -108,6 +108,16 @@ namespace Unique.DTO.Table.Switch
 		NECNEAXClass5					= 47,
 		SX20							= 48,
 		// Named by 001 FrmJuniorScriptPrompts (feature text of the set's features); the next free value.
-		LawSignal						= 49
+		LawSignal						= 49,
+		// Named by 001 frm_WorkOrderDetail.2 (default switch type of a new order's ribbon); the next free value.
+		Vista350						= 50,
+		// Named by 001 ButtonPropertiesDisplayNew (the add-actions a switch type allows); the next free values.
+		StarComH = 51,
+		iPecs = 52,
+		reachMe = 53,
+		iClass = 54,
+		Ambasador = 55,
+		CiscoIpPhone = 56,
+		Cisco8800 = 57
 	}
 }

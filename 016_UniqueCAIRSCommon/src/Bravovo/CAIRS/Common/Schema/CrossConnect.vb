@@ -125,6 +125,14 @@ Namespace Global.Unique.CAIRS.Common.Schema
             m_DbFields.Add(New DBField(TableName, Fields.Rack.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Rack of the cross connect (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.PortDirectoryNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Port Directory Number of the cross connect (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.DesignGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Design Guid of the cross connect (named by the client's set management)."))
+            ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling; the Connectivity view selects them.
+            m_DbFields.Add(New DBField(TableName, Fields.TerminalLinkGUID.ToString, False, GetType(Guid), p_fieldDescription:="The cross terminal this connectivity links to (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.AppearanceBayNumber.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The bay number of the appearance (a new connectivity starts at 1) (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.PerformBy.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="Who performs the connectivity work (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Plan.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The plan of the connectivity (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Working.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The working state of the connectivity (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.TerminalName.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The terminal name shown on the connectivity header (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.ParentConnectivityGuid.ToString, False, GetType(Guid), p_fieldDescription:="The connectivity this one was split off from (named by the client's connectivity control)."))
             Return m_DbFields
         End Function
 
@@ -405,6 +413,14 @@ Namespace Global.Unique.CAIRS.Common.Schema
             Rack
             PortDirectoryNumber
             DesignGuid
+            ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling.
+            TerminalLinkGUID
+            AppearanceBayNumber
+            PerformBy
+            Plan
+            Working
+            TerminalName
+            ParentConnectivityGuid
         End Enum
     End Class
 End Namespace

@@ -43,6 +43,10 @@ Namespace Global.Unique.CAIRS.Common.Schema
             ' The value is an Int16, so Position can hold at most 32767.
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Position.ToString, True, GetType(System.Int16), , , , , , "Allows connectivity to sort in the order it was entered."))
 
+            ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling; ConnectivityTerminalList selects them.
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.DisplayPath.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The path shown for the terminal entry (named by the client's connectivity control)."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.DisplayPhysical.ToString, False, GetType(String), p_maxLength:=100, p_fieldDescription:="The physical location shown for the terminal entry (named by the client's connectivity control)."))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.UserComment.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="The user comment on the terminal entry (named by the client's connectivity control)."))
             Return m_DbFields
         End Function
 
@@ -164,6 +168,10 @@ Namespace Global.Unique.CAIRS.Common.Schema
             PositionNumber
             Frame
             Sequence
+            ' Columns the client's FacilitiesConnectivityControl names; nullable, session-8 ruling.
+            DisplayPath
+            DisplayPhysical
+            UserComment
         End Enum
     End Class
 End Namespace

@@ -22,6 +22,18 @@ namespace Unique.Framework.Orders.CustomBO.Component.Model
     public class ComponentGroup
     {
         public string Name { get; set; }
+
+        /// <summary>The kind of component the group holds, as the order's tabs name it (e.g. "Cisco Set", "Set Device").</summary>
+        public string ComponentType { get; set; }
+
+        /// <summary>The group's component records.</summary>
+        public System.Data.DataTable Data { get; set; }
+
+        /// <summary>The group's component records (an empty table named after the group when none were loaded).</summary>
+        public System.Data.DataTable ToDataTable()
+        {
+            return Data ?? new System.Data.DataTable(Name);
+        }
     }
 
     /// <summary>
