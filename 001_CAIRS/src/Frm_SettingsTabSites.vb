@@ -1,0 +1,45 @@
+Option Strict On
+Option Explicit On
+Imports Unique.CAIRS
+
+''' <summary>
+''' Menu list of Sites: the records of Common.Actions.Site (its list, open, new, insert, update, delete actions), opened in FrmSiteMain.
+''' </summary>
+Public Class Frm_SettingsTabSites
+    Inherits CAIRSMenuTreeForm
+
+    Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
+        MyBase.New(GetSettings(), e)
+    End Sub
+
+    ''' <summary>Shared because its result is passed to MyBase.New.</summary>
+    Public Shared Function GetSettings() As MenuListHelper
+        Dim settings As New MenuListHelper()
+        settings.Caption = "Sites"
+        settings.BannerImage = My.Resources.Images.Sites_24
+        With settings.ActionItems
+            .List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.List)
+            .SelectRecord = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.[Select], MenuListHelper.EnableForRecordState.SelectedRow)
+            .InsertBegin = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.InsertBegin)
+            .Insert = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.Insert)
+            .Update = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.Update)
+            .Delete = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.Delete, MenuListHelper.EnableForRecordState.SelectedRow)
+        End With
+        Return settings
+    End Function
+
+    Protected Overrides Function CreateNewEditForm() As FrmGenericEditMain
+        Return New FrmSiteMain(AddressOf CallBack, AddressOf ExecuteDeleteRecord)
+    End Function
+
+    ''' <summary>The actions the menu entry's privileges are checked against.</summary>
+    Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
+        Return New Common.Actions.ActionSecurityGroup(New Common.Actions.Site)
+    End Function
+
+    ''' <summary>Whether the current user may run a site action (no message when not).</summary>
+    Public Shared Function IsSiteActionAllowed(ByVal actionKey As String) As Boolean
+        Return UICore.PermissionHelper.ActionAllowed(actionKey, False)
+    End Function
+
+End Class
