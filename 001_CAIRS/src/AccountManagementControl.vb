@@ -119,9 +119,9 @@ Public Class AccountManagementControl
             Dim addedAllChargesKey As Boolean = False
             For Each dr As DataRow In dt.Rows
                 Dim chargeKey = CType(dr("ValueKEY"), Unique.DTO.Table.BilledAssignmentAccounts.ChargeType)
-                If chargeKey = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.AllCalls Then
+                If chargeKey = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges Then
                     addedAllChargesKey = True
-                ElseIf (chargeKey = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.NotApplicable) Then
+                ElseIf (chargeKey = Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges) Then
 
                     ' NotApplicable keeps its loaded text when no caption is set.
                     If Not String.IsNullOrEmpty(AllChargesCaption) Then
@@ -135,7 +135,7 @@ Public Class AccountManagementControl
             If Not addedAllChargesKey Then
                 Dim allChargesRow As DataRow = dt.NewRow
                 ' The key is written as a Byte, not as the enum value.
-                allChargesRow("ValueKEY") = CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.AllCalls)
+                allChargesRow("ValueKEY") = CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges)
                 allChargesRow("DataVALUE") = "Call Charges"
                 dt.Rows.Add(allChargesRow)
             End If

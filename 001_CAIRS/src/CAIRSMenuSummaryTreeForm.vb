@@ -463,6 +463,20 @@ Public Class CAIRSMenuSummaryTreeForm
     ''' Stores the summary and detail bands.
     ''' </summary>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' Gives an edit form this menu opens the menu's item, the metadata key of the menu's primary
+    ''' record schema (its table name) and the menu's report model, so its reports and favorites
+    ''' are kept under the same keys as the menu's.
+    ''' </summary>
+    Protected Sub SetFrmMainMetaProperties(ByVal frm As FrmGenericEditMain)
+        If frm Is Nothing Then Exit Sub
+        frm.MenuProperties = New NewCAIRSMenuFormEventArgs
+        frm.MenuProperties.MenuItem = Me.RelatedMenuItem
+        Dim primarySchema As IClsDataDefinition = TryCast(Me.PrimaryRecordSchemaForMetadata, IClsDataDefinition)
+        If primarySchema IsNot Nothing Then frm.PrimarySchemaMetadataKey = primarySchema.TableOrViewName
+        frm.MenuReportViewModel = Me.MenuModel
+    End Sub
+
     Protected Class SummaryTreeBands
         Public DetailBand As Infragistics.Win.UltraWinGrid.UltraGridBand
         Public SummaryBand As Infragistics.Win.UltraWinGrid.UltraGridBand

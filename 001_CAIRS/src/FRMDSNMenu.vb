@@ -85,9 +85,9 @@ Public Class FrmDSNMenu
 
         'Add fields to column list on grid
         ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.is_ic))
-        ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.country_name))
-        ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.operator_region))
-        ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.operator_name))
+        ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.Country))
+        ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.Region))
+        ListMenuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Common.Schema.View.OperatorDSNList.Fields.DSN_Listing))
 
         'Return the Added Items that will be processed
         Return ListMenuSettings

@@ -452,7 +452,7 @@ Partial Public Class FrmAS5300Detail
         ' After a save it always loads by this record's GUID.
         If Not afterSave AndAlso m_tdmToAs5300Details IsNot Nothing AndAlso m_tdmToAs5300Details.UpdateAssignmentRecord Then
             'Connectivity ALWAYS matches assignment linkage
-            cntConnectivity.LoadByRecordGuidAsync(m_tdmToAs5300Details.TdmData.ConfiguredSetDevice.GUID, Common.Schema.Assignment.Fields.AssignmentGUID, Me.GuidFieldValue, Common.Schema.Assignment.Fields.GUID)
+            cntConnectivity.LoadByRecordGuidAsync(m_tdmToAs5300Details.TdmData.ConfiguredSetDevice.GUID, Common.Schema.Assignment.Fields.SetGUID, Me.GuidFieldValue, Common.Schema.Assignment.Fields.GUID)
         Else
             cntConnectivity.LoadByRecordGuidAsync(Me.GuidFieldValue, Common.Schema.Assignment.Fields.GUID, Guid.Empty, Nothing)
         End If

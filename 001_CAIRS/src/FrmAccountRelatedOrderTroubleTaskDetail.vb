@@ -144,7 +144,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
         srchOrders.InitControl(m_treeOrders, False)
     End Sub
     Private Sub LoadOrdersAsync_AddOrderModelKeys(ByVal lstParams As List(Of UniqueModelStateItem))
-        Dim fldName As String = WorkOrderListView.Fields.SAIRMCC.ToString
+        Dim fldName As String = WorkOrderListView.Fields.Current_Status.ToString
 
         Dim grp As New Group(SearchOperator.[And])
 
@@ -166,7 +166,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
                 ' completion date is recorded. For example, a row run on the 10th with a due date
                 ' of the 10th is not past due, while one due on the 9th is.
                 grp.AddItemToSearch(New Item(WorkOrderListView.Fields.Due_Date.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
-                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.ReqCompletedDate.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.Close_Date.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
         End Select
 
         ' For All, the group stays empty, so the query is limited only by the account GUID key.
@@ -266,7 +266,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
     Private Sub LoadTroublesAsync_AddTroubleModelKeys(ByVal lstParams As List(Of UniqueModelStateItem))
         ' Troubles are filtered on the same WorkOrderListView fields and WorkOrderStatus values as
         ' orders.
-        Dim fldName As String = WorkOrderListView.Fields.SAIRMCC.ToString
+        Dim fldName As String = WorkOrderListView.Fields.Current_Status.ToString
 
         Dim grp As New Group(SearchOperator.[And])
 
@@ -283,7 +283,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
                 'Dont do anything. This adds no filters to the whole data set
             Case TroubleFilterOptions.PastDue
                 grp.AddItemToSearch(New Item(WorkOrderListView.Fields.Due_Date.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
-                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.ReqCompletedDate.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(WorkOrderListView.Fields.Close_Date.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
         End Select
 
         If grp.HasItems Then lstParams.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", grp))    'Do this to add a filter to the query
@@ -374,7 +374,7 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
         srchTasks.InitControl(m_treeTasks, False)
     End Sub
     Private Sub LoadTasksAsync_AddTaskModelKeys(ByVal lstParams As List(Of UniqueModelStateItem))
-        Dim fldName As String = WorkOrderListView.Fields.SAIRMCC.ToString
+        Dim fldName As String = WorkOrderListView.Fields.Current_Status.ToString
 
         Dim grp As New Group(SearchOperator.[And])
 
@@ -382,14 +382,14 @@ Public Class FrmAccountRelatedOrderTroubleTaskDetail
             Case TaskFilterOptions.Open
                 ' Tasks are split by whether DateCompleted is null rather than by a status code.
                 ' Open and Closed together cover every row.
-                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.DateCompleted.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.Close_Date.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
             Case TaskFilterOptions.Closed
-                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.DateCompleted.ToString, " IS NOT ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.Close_Date.ToString, " IS NOT ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
             Case TaskFilterOptions.All
                 'Dont do anything. This adds no filters to the whole data set
             Case TaskFilterOptions.PastDue
-                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.DateDue.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
-                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.DateCompleted.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.Due_Date.ToString, "<", DateTime.Now.Date, DbType.Date, "", SimpleSqlFunctionType.None))
+                grp.AddItemToSearch(New Item(GeneralTaskAccountHistory.Fields.Close_Date.ToString, " IS ", DBNull.Value, DbType.Object, "", SimpleSqlFunctionType.None))
         End Select
 
         If grp.HasItems Then lstParams.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", grp))    'Do this to add a filter to the query

@@ -26,7 +26,7 @@ Partial Class FrmActiveCallReportMenu
         Me.grdReport = New CAIRS.GridControl()
         Me.stbFormStatus = New Infragistics.Win.UltraWinStatusBar.UltraStatusBar()
         Me.ElementHost1 = New System.Windows.Forms.Integration.ElementHost()
-        Me.PagerControl1 = New Unique.WPFToolKit.BaseControl.Pager.PagerControl()
+        Me.PagerControl1 = New Unique.WPFToolKit.PagedList()
         Me.SuspendLayout()
         '
         'srchReport
@@ -92,5 +92,5 @@ Partial Class FrmActiveCallReportMenu
     Friend WithEvents grdReport As CAIRS.GridControl
     Friend WithEvents stbFormStatus As Infragistics.Win.UltraWinStatusBar.UltraStatusBar
     Friend WithEvents ElementHost1 As System.Windows.Forms.Integration.ElementHost
-    Friend PagerControl1 As Unique.WPFToolKit.BaseControl.Pager.PagerControl
+    Friend PagerControl1 As Unique.WPFToolKit.PagedList
 End Class

@@ -123,7 +123,7 @@ Public Class FrmActiveCallsSummaryTreeList
         Dim callsActions As New Unique.CAIRS.Common.Actions.ActiveCalls
         Dim schema As Unique.CAIRS.Common.Schema.View.CallRecordList = callsActions.DisplayList.SchemaRef
         Dim fieldName As String
-        fieldName = schema.Fn(Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.WaitTimeMinutes, False)
+        fieldName = schema.Fn(Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Minutes, False)
         FrmActiveCallsMenu.CallSummaryManager.ManageCallDurationField(TreeController, fieldName)
         Return True
     End Function

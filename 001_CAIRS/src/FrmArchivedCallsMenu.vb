@@ -57,21 +57,21 @@ Public Class FrmArchivedCallsMenu
         With listSettings.ViewList
             ' Each view name is the field's enum member name, so renaming a member renames its
             ' view. Views appear in the order added.
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallReferenceNumber, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Number, Schema.View.CallRecordArchiveList.Fields).ToString)
             ' The view list and SimpleListKey both use mc_SimpleView, so the two names always
             ' match.
             .Add(mc_SimpleView)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallDateAndTime, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallerName, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallReceivedBy, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.LocationName, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.IncidentDateAndTime, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CategoryName, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CrownAttorneyOffice, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallCategory, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallCloseDateAndTime, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.ReviewLevel, Schema.View.CallRecordArchiveList.Fields).ToString)
-            .Add(CType(Schema.View.CallRecordArchiveList.Fields.CallExitedDateAndTime, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Date_Called, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Subscriber, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Called_Number, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Site, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Call_Date, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Call_Type, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Organization, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Jurisdiction, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Call_Disconnected_Time_Of_Day, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Billed, Schema.View.CallRecordArchiveList.Fields).ToString)
+            .Add(CType(Schema.View.CallRecordArchiveList.Fields.Call_Disconnected_Time_Of_Day, Schema.View.CallRecordArchiveList.Fields).ToString)
         End With
 
         Return listSettings

@@ -46,13 +46,13 @@ Public Class FrmAssignedInvMenu
 
 		menuSettings.ImageList = imgList
 
-        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.account_phone_No))
-        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.facility_Name))
-        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.assignment_Account_Num))
+        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.Account_Number))
+        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.Site))
+        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.Account_Number))
         menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.end_User_Individual_Name))
-        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.service_Type_Name))
-        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.charge_Category_Name))
-        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.set_Nickname))
+        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.Item_Type))
+        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.Billable_Cost_Type_Name))
+        menuSettings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.AssignedInvReport.Fields.Item_Number_or_Name))
         ' Must match mc_CustomView as checked in ViewGroupRelatedColumn, which turns on
         ' user-defined grouping.
         menuSettings.ViewList.Add(mc_CustomView)
@@ -169,7 +169,7 @@ Public Class FrmAssignedInvMenu
     End Sub
 
     Protected Overrides Function CreateNewEditForm() As FrmGenericEditMain
-        Return New FrmConfiguredItemAccountEquipmentMain(New FrmGenericEditMain.Callback(AddressOf Me.CallBack))
+        Return New FrmConfiguredItemAccountEquipmentMain(New FrmGenericEditMain.Callback(AddressOf Me.CallBack), Nothing)
 
     End Function
 
@@ -225,10 +225,10 @@ Public Class FrmAssignedInvMenu
             ' Summary keys are added only once per band, so reloading the same layout does not add
             ' the totals a second time.
             If level1Band.Summaries.Count = 0 Then
-                Dim countColonIdColumnName As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.account_Phone_No.ToString
-                Dim oneTime As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.np_Amount.ToString
-                Dim recur As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.mrc_Amount.ToString
-                Dim qty As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.item_Quantity.ToString
+                Dim countColonIdColumnName As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.Account_Count.ToString
+                Dim oneTime As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.Total_One_Time_Charges.ToString
+                Dim recur As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.Total_Recurring_Charges.ToString
+                Dim qty As String = Unique.CAIRS.Common.Schema.View.AssignedInventoryFutureSummary.Fields.Total_Quantity.ToString
 
                 level1Band.Summaries.Add("TTotals", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(0), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
                 level1Band.Summaries.Add("TCount", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(countColonIdColumnName), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)

@@ -279,7 +279,7 @@ Partial Public Class FrmBasicOrganizationMenu
 	Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
 		Dim actionGroup As New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New Unique.CAIRS.Common.Actions.Organization)
 		actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.OrganizationAccountAssoc(), "Related Accounts")
-		actionGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.ActiveCalls(), "Call Records", Unique.DTO.Table.ActionSecurity.ActionTypes.List, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.All)
+		actionGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.ActiveCalls(), "Call Records", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
 		Return actionGroup
 	End Function
 

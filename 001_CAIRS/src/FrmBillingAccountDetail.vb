@@ -155,8 +155,8 @@ Public Class FrmBillingAccountDetail
 #Region "Common - Loading"
 
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
-        Dim strDontRetrieveDropDown As New Specialized.StringCollection
-        strDontRetrieveDropDown.Add(Common.Schema.BillingAccount.Fields.Address_GUID.ToString)
+        Dim strDontRetrieveDropDown As New List(Of String)
+        strDontRetrieveDropDown.Add(Common.Schema.BillingAccount.Fields.BillingAddressGUID.ToString)
         amcBillingAccount.DontRetrieveDropDown = strDontRetrieveDropDown
 
         'set the account type for the billing account
@@ -183,7 +183,7 @@ Public Class FrmBillingAccountDetail
         If m_accountType = Common.Schema.BillingAccount.Account_Type.Official Then
             ' Official accounts have no subscriber pane and take their address from the account
             ' record instead.
-            m_AddressGUID = Utilities.GuidHelper.ObjectToGuid(Me(schBillAcct.Fn(Common.Schema.BillingAccount.Fields.Address_GUID, False), True, False))
+            m_AddressGUID = Utilities.GuidHelper.ObjectToGuid(Me(schBillAcct.Fn(Common.Schema.BillingAccount.Fields.BillingAddressGUID, False), True, False))
         Else
             InitSubscriberAMC()
         End If
@@ -261,7 +261,7 @@ Public Class FrmBillingAccountDetail
         End If
 
         ' Reloads the control from the model state returned by the insert or update.
-        Return Me.amcFundedProgram.Initialize(objModel, 0, Nothing)
+        Me.amcFundedProgram.Initialize(objModel, 0, Nothing) : Return True
     End Function
 
     Private Function HasChangesFundedProgramRelatedData() As Boolean
@@ -327,7 +327,7 @@ Public Class FrmBillingAccountDetail
 
     Public ReadOnly Property AddressGUID() As Guid
         Get
-            Return Utilities.GuidHelper.ObjectToGuid(Me(schBillAcct.Fn(Common.Schema.BillingAccount.Fields.Address_GUID, False), True, False))
+            Return Utilities.GuidHelper.ObjectToGuid(Me(schBillAcct.Fn(Common.Schema.BillingAccount.Fields.BillingAddressGUID, False), True, False))
         End Get
     End Property
 
@@ -443,7 +443,7 @@ Public Class FrmBillingAccountDetail
             If amcSubscriberInfo_isNot_Clear() Then
                 ' The new subscriber is stamped with this account's GUID before the insert so that
                 ' it is linked to the account.
-                amcSubscriberInfo.TheGrid.Rows(0).Cells(Common.Schema.View.SubscriberBillingAccountView.Fields.Account_GUID.ToString).Value = accountGUID
+                amcSubscriberInfo.TheGrid.Rows(0).Cells(Common.Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString).Value = accountGUID
                 Dim result As Boolean = amcSubscriberInfo.Save("Subscribers.INSERT", True, True)
                 If result Then
                     ' After the first insert, later saves on this form take the update branch.
@@ -457,7 +457,7 @@ Public Class FrmBillingAccountDetail
                 If amcSubscriberInfo.HasChanges = True Then
                     ' The account GUID is written again so the saved subscriber keeps pointing at
                     ' this account.
-                    amcSubscriberInfo.CurrentFieldValue(Common.Schema.View.SubscriberBillingAccountView.Fields.Account_GUID.ToString, False, False, False) = accountGUID
+                    amcSubscriberInfo.CurrentFieldValue(Common.Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString, False, False, False) = accountGUID
                     Dim result As Boolean = amcSubscriberInfo.Save("Subscribers.UPDATE", True, True)
                     Return result
                 End If
@@ -488,7 +488,7 @@ Public Class FrmBillingAccountDetail
             Return True
         ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Last_Name, False)).Value.ToString.Trim.Length > 0 Then
             Return True
-        ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.TelephoneNumber, False)).Value.ToString.Trim.Length > 0 Then
+        ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Contact_Phone_Number, False)).Value.ToString.Trim.Length > 0 Then
             Return True
         ElseIf amcSubscriberInfo.TheGrid.Rows(0).Cells(m_schSubscriber.Fn(Common.Schema.SubscriberMain.Fields.Email_Address, False)).Value.ToString.Trim.Length > 0 Then
             Return True

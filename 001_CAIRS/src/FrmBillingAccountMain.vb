@@ -10,6 +10,7 @@ Imports Unique.CAIRS.Common.Schema.Connector_Extensions
 Imports Unique.CAIRS.Common.Schema.View
 Imports Unique.Framework
 Imports Unique.Utilities
+Imports Unique.Utilities.ADOMod
 Imports Unique.Utilities.Search
 Imports Unique.CAIRS.Common.SysSettings
 Imports Unique.CAIRS.Common.SysSettings.ComponentSettings
@@ -637,7 +638,7 @@ Public Class FrmBillingAccountMain
 
         If m_frmOrganizationList Is Nothing Then
 
-            m_frmOrganizationList = New FrmGenericOrgListAssoc(New BillingAccountOrgAssoc)
+            m_frmOrganizationList = New FrmGenericOrgListAssoc(New Actions.BillingAccountOrgAssoc)
 
             ' A failed organization load is discarded silently, with no ShowDetailsAltFormFailed
             ' call.
@@ -682,7 +683,7 @@ Public Class FrmBillingAccountMain
 
 
             'get auto authorization status
-            msAutoSettings.HashTable.Add("AutoNumberType", DTO.Table.AutoNumberSchema.Component.AuthCodes)
+            msAutoSettings.HashTable.Add("AutoNumberType", DTO.Table.AutoNumberSchema.Component.Auth_Code)
             WinController.TransferControl(msAutoSettings)
 
             ' ReturnValue is the auto-number flag for auth codes. When it is False, no code is
@@ -697,7 +698,7 @@ Public Class FrmBillingAccountMain
 
                     Dim row As DataRow = ds.Tables(0).NewRow
 
-                    row.Item(schAuthorizationCode.Fn(AuthorizationCode.Fields.AuthorizationCodeGUID, False)) = Guid.NewGuid
+                    row.Item(schAuthorizationCode.Fn(AuthorizationCode.Fields.GUID, False)) = Guid.NewGuid
                     row.Item(schAuthorizationCode.Fn(AuthorizationCode.Fields.BillingAccountGUID, False)) = GuidFieldValue
                     ' The new code is stored as the literal text "Auto" on a fresh GUID, tied to
                     ' this account.
@@ -1062,7 +1063,7 @@ Public Class FrmBillingAccountMain
                 Dim newAddressGUID As Guid
                 ' After a successful header save, any AddressGUID now on the header is also
                 ' recorded as an assignment to the account through AddNewAddress.
-                newAddressGUID = GuidHelper.ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(sch.Fn(Schema.BillingAccount.Fields.AddressGUID, False), True, False, False))
+                newAddressGUID = GuidHelper.ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(sch.Fn(Schema.BillingAccount.Fields.BillingAddressGUID, False), True, False, False))
 
                 If newAddressGUID <> Guid.Empty Then
                     AddNewAddress(newAddressGUID)
@@ -1162,7 +1163,7 @@ Public Class FrmBillingAccountMain
 
         actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BillingAccountOrgAssoc, "Organization")
         actionGroup.AddActionClass(New Subscribers, "Subscribers")
-        actionGroup.AddActionItemKey(New BillingReportConfiguration, "Reports", DTO.Table.ActionSecurity.ActionTypes.Report, DTO.Table.ActionSecurity.ActionInterfaceTypes.Custom)
+        actionGroup.AddActionItemKey(New BillingReportConfiguration, "Reports", DTO.Table.ActionSecurity.ActionTypes.ListKey, DTO.Table.ActionSecurity.ActionInterfaceTypes.Special_Actions)
 
         FrmActivityLogByRecord.RelatedActionsAdd(actionGroup)
 
@@ -1209,8 +1210,8 @@ Public Class FrmBillingAccountMain
 
         Dim ms As New ModelState("BillingAccount.LIST")
         Dim schBillingAccountList As New BillingAccountList
-        Dim fldAccountGUID As String = schBillingAccountList.Fn(BillingAccountList.Fields.BillingAccountGUID)
-        Dim fldInitialCreateDate As String = schBillingAccountList.Fn(BillingAccountList.Fields.InitialStartDate)
+        Dim fldAccountGUID As String = schBillingAccountList.Fn(BillingAccountList.Fields.GUID)
+        Dim fldInitialCreateDate As String = schBillingAccountList.Fn(BillingAccountList.Fields.Created_Date)
 
         Dim searchGroup As New Group(SearchOperator.OR)
         searchGroup.AddItemToSearch(New Item(fldAccountGUID, "=", GuidFieldValue, DbType.Guid, "", SimpleSqlFunctionType.None))
@@ -1289,8 +1290,8 @@ Public Class FrmBillingAccountMain
     ''' hides this field only inside that method.
     ''' </summary>
     Private schComplete As New AccountBalanceUnofficialComplete
-    Private fldCurrStatus As String = schComplete.Fn(AccountDaysPastDue.Fields.StatusID, False)
-    Private fldCurrGUID As String = schComplete.Fn(AccountDaysPastDue.Fields.AccountGUID, False)
+    Private fldCurrStatus As String = schComplete.Fn(AccountDaysPastDue.Fields.Status, False)
+    Private fldCurrGUID As String = schComplete.Fn(AccountDaysPastDue.Fields.GUID, False)
 
     Private Sub UpdateStatusBarAfterLoad(ByVal dtOverdue As DataTable, ByVal officialBalance As Boolean, _
                                         ByVal dtPending As DataTable, ByVal schPending As AccountsPendingStatusChange, _
@@ -1321,13 +1322,13 @@ Public Class FrmBillingAccountMain
                     dr, "Balance", False, "Last Statement Non-Reimbursable Balance: ", Nothing)
                 StatusUpdateKey(schOfficial.FnOverdue(AccountOverdueBalance.AdditionalFields.PendingPayment, False), _
                     dr, "Pending Payments", False, "Pending Payments: ", Nothing)
-                fldAccountStanding = schOfficial.Fn(AccountDaysPastDue.Fields.AccountStanding, False)
+                fldAccountStanding = schOfficial.Fn(AccountDaysPastDue.Fields.Days_Past_Due, False)
             Else
                 StatusUpdateKey(schComplete.FnOverdue(AccountOverdueBalance.AdditionalFields.OverdueBalance, False), _
                     dr, "Balance", False, "Last Statement Non-Reimbursable Balance: ", Nothing)
                 StatusUpdateKey(schComplete.FnOverdue(AccountOverdueBalance.AdditionalFields.PendingPayment, False), _
                     dr, "Pending Payments", False, "Pending Payments: ", Nothing)
-                fldAccountStanding = schComplete.Fn(AccountDaysPastDue.Fields.AccountStanding, False)
+                fldAccountStanding = schComplete.Fn(AccountDaysPastDue.Fields.Days_Past_Due, False)
             End If
 
             ' Account standing is the number of days past due. It is shown only when greater than
@@ -1346,16 +1347,16 @@ Public Class FrmBillingAccountMain
 
             If officialBalance Then
                 If Not DisableOfficialAccountStatus Then 'Suppress display of Account Status staggered delinquency calculation values
-                    StatusUpdateKey(schOfficial.FnAdditional(AccountBalanceOfficialComplete.AdditionalFields.AccountStandingDescription, False), _
+                    StatusUpdateKey(schOfficial.FnAdditional(AccountBalanceOfficialComplete.AdditionalFields.Current_Account_Standing, False), _
                         dr, "Current Account Standing", False, Nothing, Nothing)
 
-                    StatusUpdateKey(schOfficial.FnAdditional(AccountBalanceOfficialComplete.AdditionalFields.ConfiguredStatus, False), _
+                    StatusUpdateKey(schOfficial.FnAdditional(AccountBalanceOfficialComplete.AdditionalFields.Current_Status, False), _
                         dr, "Current Status", False, Nothing, Nothing)
                 End If
             Else
                 ' Only the unofficial view carries paycheckage days. A null value leaves days at
                 ' 0, which removes the key.
-                Dim fldPaycheckageDays As String = schComplete.FnStanding(AccountBalanceWithStanding.AdditionalFields.PaycheckageDays, False)
+                Dim fldPaycheckageDays As String = schComplete.FnStanding(AccountBalanceWithStanding.AdditionalFields.Days_In_Paycheckage, False)
                 Dim days As Integer
 
                 If Not dr.IsNull(fldPaycheckageDays) Then
@@ -1369,10 +1370,10 @@ Public Class FrmBillingAccountMain
                     StatusRemoveKey(fldPaycheckageDays)
                 End If
 
-                StatusUpdateKey(schComplete.FnAdditional(AccountBalanceUnofficialComplete.AdditionalFields.AccountStandingDescription, False), _
+                StatusUpdateKey(schComplete.FnAdditional(AccountBalanceUnofficialComplete.AdditionalFields.Current_Account_Standing, False), _
                     dr, "Current Account Standing", False, Nothing, Nothing)
 
-                StatusUpdateKey(schComplete.FnAdditional(AccountBalanceUnofficialComplete.AdditionalFields.ConfiguredStatus, False), _
+                StatusUpdateKey(schComplete.FnAdditional(AccountBalanceUnofficialComplete.AdditionalFields.Current_Status, False), _
                     dr, "Current Status", False, Nothing, Nothing)
             End If
 
@@ -1385,7 +1386,7 @@ Public Class FrmBillingAccountMain
 
         End If
 
-        Dim fldPendingStatus As String = schPending.FnAdditional(AccountsPendingStatusChange.AdditionalFields.ConfiguredStatus, False)
+        Dim fldPendingStatus As String = schPending.FnAdditional(AccountsPendingStatusChange.AdditionalFields.Pending_Status, False)
 
         If IsDataTableWithRows(dtPending) Then
 
@@ -1394,7 +1395,7 @@ Public Class FrmBillingAccountMain
             ' Reopen share a label, Closed is labelled "Rotation date", and any other status uses
             ' its enum name.
             Dim pendingStatus As Schema.BillingAccount.Status = CType(CByte(drPending.Item(fldPendingStatus)), Schema.BillingAccount.Status)
-            Dim pendingStatusDate As DateTime = CDate(drPending.Item(schPending.FnAdditional(AccountsPendingStatusChange.AdditionalFields.ChangeDate, False)))
+            Dim pendingStatusDate As DateTime = CDate(drPending.Item(schPending.FnAdditional(AccountsPendingStatusChange.AdditionalFields.Pending_Date_Requested, False)))
 
             Dim dateDescription As String
 

@@ -108,7 +108,7 @@ Public Class FrmBillingAccountTypeServiceOverride
     ''' belongs to the loaded account type.
     ''' </summary>
     Private Sub m_treeCallType_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeCallType.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountTypeGuid.ToString(), Me.m_treeCallType.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountGUID.ToString(), Me.m_treeCallType.PrimarySearchGuid)
     End Sub
 
     Private Sub m_treeEquipServiceType_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeEquipServiceType.AfterRowAdded

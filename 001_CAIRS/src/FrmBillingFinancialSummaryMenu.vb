@@ -27,6 +27,12 @@ Public Class FrmBillingFinancialSummaryMenu
 #End Region
 
 #Region "Overrides Implements"
+    ' Image indexes in the Settings image list: "add" is added first, "delete" second; editing has
+    ' no image of its own (-1, ActionItem's default).
+    Private Const ui_NewRecord As Integer = 0
+    Private Const ui_DeleteRecord As Integer = 1
+    Private Const ui_EditRecord As Integer = -1
+
     Private Shared Function Settings() As MenuListHelper
         Dim helper As New MenuListHelper
         helper.BannerImage = My.Resources.Images.Finance_Sum_24

@@ -108,7 +108,7 @@ Public Class FrmBillingReportMenu
                 Exit Sub
             End If
 
-            Dim col_AccountType As Integer = .Columns(BillingAccount.Fields.AccountType.ToString()).Index
+            Dim col_AccountType As Integer = .Columns(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Type.ToString()).Index
             Dim maxCol As Integer = .Columns.Count
 
             Me.grdReportResults.UltraGrid.DisplayLayout.Override.FixedRowStyle = Infragistics.Win.UltraWinGrid.FixedRowStyle.Bottom
@@ -224,15 +224,15 @@ Public Class FrmBillingReportMenu
 
         Dim ds As DataSet = DirectCast(m_modelLoadedReport.HashTable("DataSet"), DataSet)
         Dim sumSchema As BillingReportSummary = truncateHelper.GetSummarySchema()
-        If (ds.Tables.Contains(sumSchema.TableName) = True) Then
-            Dim objSummary As New Unique.CAIRS.Common.Helpers.Billing.BaseReportSummary(truncateHelper, ds.Tables(sumSchema.TableName), sumSchema)
+        If (ds.Tables.Contains(sumSchema.TableOrViewName) = True) Then
+            Dim objSummary As New Unique.CAIRS.Common.Helpers.Billing.BaseReportSummary(truncateHelper, ds.Tables(sumSchema.TableOrViewName), sumSchema)
 
             Dim objSummaryExport As New Unique.CAIRS.Common.Helpers.Billing.ReportSummaryDatasetExport(objSummary, UICore.CoreSettingsManager.GetLocalCurrencySymbol())
             ExportForm_DoExport_UpdateHeading(objSummaryExport, truncateHelper)
 
             ' For a rollup report the summary is exported ahead of the grid; otherwise it follows
             ' the grid.
-            If (truncateHelper.ReportSelection = Unique.CAIRS.Common.Schema.BillingReportTemplate.ReportSelection.Rollup) Then
+            If (truncateHelper.ReportSelection = Unique.DTO.Table.BillingReportTemplate.ReportSelection.Charge_Summary_By_Rollup_Organization) Then
                 lstExportObjects.Insert(0, objSummaryExport)
             Else
                 lstExportObjects.Add(objSummaryExport)

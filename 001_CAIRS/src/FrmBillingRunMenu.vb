@@ -210,9 +210,9 @@ Public Class FrmBillingRunMenu
             Dim brs_ As New View.BillingRunSummaryMenu
             ' For the Billing Summary view the value becomes "SUM(a) AS a,SUM(b) AS b" for the
             ' allotted and billed columns. Other views leave it empty and add no key.
-            field_ += CreateSqlSum(brs_.SelectColumnName(View.BillingRunSummaryMenu.Fields.AllottedAmount_sum))
+            field_ += CreateSqlSum(brs_.Fn(View.BillingRunSummaryMenu.Fields.AllottedAmount_sum))
             field_ += ","
-            field_ += CreateSqlSum(brs_.SelectColumnName(View.BillingRunSummaryMenu.Fields.TotalBilled_sum))
+            field_ += CreateSqlSum(brs_.Fn(View.BillingRunSummaryMenu.Fields.TotalBilled_sum))
         End If
 
         If String.IsNullOrEmpty(field_) = False Then

@@ -40,9 +40,9 @@ Public Class FrmBillingSettingsMenu
         With m_Settings
             .BannerImage = My.Resources.Images.BA_Reassign_24
             .Caption = "Billing Settings"
-            .ActionItems.List = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.List())
-            .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem((New Common.Actions.SystemSettings.View()), MenuListHelper.EnableForRecordState.SelectedRow)
-            .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.Update())
+            .ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.SystemSettings.List)
+            .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem(Common.Actions.SystemSettings.[Select], MenuListHelper.EnableForRecordState.SelectedRow)
+            .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem(Common.Actions.SystemSettings.Update)
             .ViewList.Add(Common.Schema.SystemSettings.Fields.Setting_Name.ToString())
             ' The Default Customer Code group is added only when this setting is true; a missing
             ' setting counts as False.
@@ -105,7 +105,7 @@ Public Class FrmBillingSettingsMenu
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim GenericEdit As New Frm_SettingsSystemSettingsDetailsGenMenu(AddressOf Me.CallBack, Me.DisplayOptionForForm)
         Dim rsData As New Common.Schema.SystemSettings
-        Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.SystemSettingsGUID)).Value))
+        Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.GUID)).Value))
         Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Setting_Name)).Value))
         GenericEdit.ShowForm(groupGuid, name)
     End Sub
@@ -118,7 +118,7 @@ Public Class FrmBillingSettingsMenu
         'need to filter out for my type of field
         Dim searchItem As New List(Of Utilities.Search.Item)
         Dim rsData As New Common.Schema.SystemSettings
-        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.SettingType), "=", "Billing Settings"))
+        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "Billing Settings"))
         Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND, searchItem)
         m_ModelState.HashTable.Add("SearchController_SearchGroup", searchGrp)
         grdPickList.InitControl(m_ModelState, False, True, True)

@@ -18,7 +18,7 @@ Public Class FrmBuildingConnectionService
         ' Rows whose band has no ConnectionPathGUID column open their connection group instead.
         ' The path details form needs a path GUID.
         If Not rowManager.ColumnExists(Unique.CAIRS.Common.Schema.View.TerminalAppearanceList.Fields.ConnectionPathGUID.ToString()) Then
-            Dim connGroupGUID = rowManager.RelatedDataRow(Unique.CAIRS.Common.Schema.View.TerminalAppearanceList.Fields.ConnectionGroupGUID.ToString())
+            Dim connGroupGUID = rowManager.RelatedDataRow(Unique.CAIRS.Common.Schema.View.TerminalAppearanceList.Fields.ConnectionGUID.ToString())
 
             Dim frmConnectionGroup As New FrmConnectionGroupMain(Nothing, 0L, Nothing)
             frmConnectionGroup.ShowForm(connGroupGUID)

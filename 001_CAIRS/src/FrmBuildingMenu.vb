@@ -239,7 +239,7 @@ Public Class FrmBuildingMenu
     Public Overrides Function ViewGroupRelatedColumn(ByVal viewGroupName As String) As String
         Select Case viewGroupName
             Case mc_BuildingPerSite
-                Return Schema.View.BuildingDisplayList.Fields.BuildingSiteLocationGUID.ToString
+                Return Schema.View.BuildingDisplayList.Fields.SiteGUID.ToString
             Case mc_BuildingPerType
                 Return Schema.View.BuildingDisplayList.Fields.Building_Type.ToString
             Case Else

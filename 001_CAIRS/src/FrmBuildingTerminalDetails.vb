@@ -143,7 +143,7 @@ Public Class FrmBuildingTerminalDetails
         bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Frame_GUID)))
         bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Block_GUID)))
         bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Pin_GUID)))
-        bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Connection_Group)))
+        bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Connection_Group_GUID)))
         '****************************************************************************************************
 
         srchFrame.BannerImage = My.Resources.Images.Frames_24

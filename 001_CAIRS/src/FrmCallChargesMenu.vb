@@ -94,9 +94,9 @@ Public Class FrmCallChargesMenu
         ' Builds "SUM(a) AS a,SUM(b) AS b" over vendor total and markup total. The aggregate
         ' columns keep their original names.
         Dim summarySelect As String _
-              = "SUM(" & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.VendorTotalAmount & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.VendorTotalAmount _
+              = "SUM(" & Unique.CAIRS.Common.Schema.View.VendorInvoiceImportedChargeDetailAll.Fields.Cost.ToString & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorInvoiceImportedChargeDetailAll.Fields.Cost.ToString _
               & "," _
-              & "SUM(" & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.MarkupTotalAmount & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.MarkupTotalAmount
+              & "SUM(" & Unique.CAIRS.Common.Schema.View.VendorInvoiceImportedChargeDetailAll.Fields.Foreign_Currency_Cost.ToString & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorInvoiceImportedChargeDetailAll.Fields.Foreign_Currency_Cost.ToString
         customSearch.Add(New Unique.Utilities.UniqueModelStateItem("Summary_SelectAddToAggregate", summarySelect))
     End Sub
     Protected Overrides ReadOnly Property HasCustomGroupByView As Boolean

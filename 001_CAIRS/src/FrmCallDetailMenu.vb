@@ -96,9 +96,9 @@ Public Class FrmCallDetailMenu
         ' Builds "SUM(a) AS a,SUM(b) AS b" over vendor total and markup total, keeping the column
         ' names.
         Dim summarySelect As String _
-              = "SUM(" & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.VendorTotalAmount & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.VendorTotalAmount _
+              = "SUM(" & Unique.CAIRS.Common.Schema.View.VendorImportCallDetailAll.Fields.Cost.ToString & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorImportCallDetailAll.Fields.Cost.ToString _
               & "," _
-              & "SUM(" & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.MarkupTotalAmount & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorInvoiceList.Fields.MarkupTotalAmount
+              & "SUM(" & Unique.CAIRS.Common.Schema.View.VendorImportCallDetailAll.Fields.Foreign_Currency.ToString & ")" & " AS " & Unique.CAIRS.Common.Schema.View.VendorImportCallDetailAll.Fields.Foreign_Currency.ToString
         customSearch.Add(New Unique.Utilities.UniqueModelStateItem("Summary_SelectAddToAggregate", summarySelect))
     End Sub
 

@@ -27,9 +27,9 @@ Public Class FrmCallRecordSettingsMenu
         With m_Settings
             .BannerImage = My.Resources.Images.ManageCommonSettings24
             .Caption = "Call Record General Settings"
-            .ActionItems.List = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.List())
-            .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem((New Common.Actions.SystemSettings.View()), MenuListHelper.EnableForRecordState.SelectedRow)
-            .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem(New Common.Actions.SystemSettings.Update())
+            .ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.SystemSettings.List)
+            .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem((Common.Actions.SystemSettings.Select), MenuListHelper.EnableForRecordState.SelectedRow)
+            .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem(Common.Actions.SystemSettings.Update)
             .ViewList.Add(Common.Schema.SystemSettings.Fields.Setting_Name.ToString())
         End With
         Return m_Settings
@@ -41,7 +41,7 @@ Public Class FrmCallRecordSettingsMenu
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim GenericEdit As New Frm_SettingsSystemSettingsDetailsGenMenu(AddressOf Me.CallBack, Me.DisplayOptionForForm)
         Dim rsData As New Common.Schema.SystemSettings
-        Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.SystemSettingsGUID)).Value))
+        Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.GUID)).Value))
         Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Setting_Name)).Value))
         GenericEdit.ShowForm(groupGuid, name)
     End Sub
@@ -55,7 +55,7 @@ Public Class FrmCallRecordSettingsMenu
         'need to filter out for my type of field
         Dim searchItem As New List(Of Utilities.Search.Item)
         Dim rsData As New Common.Schema.SystemSettings
-        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.SettingType), "=", "Call Records"))
+        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "Call Records"))
         Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND, searchItem)
         m_ModelState.HashTable.Add("SearchController_SearchGroup", searchGrp)
         grdPickList.InitControl(m_ModelState, False, True, True)

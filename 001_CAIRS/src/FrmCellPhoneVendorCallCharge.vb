@@ -100,12 +100,12 @@ Public Class FrmCellPhoneVendorCallCharge
         m_treeUnbilled = New UniqueGridTreeController(Me.grdUnbilledCalls.UltraGrid, usaName)
         m_treeUnbilled.UseSearchOnDemand = True
 
-        Dim sc As Schema.View.VendorInvoiceCallChargeDetailUnbilled = (New Common.Display.Keys.VendorInvoiceCallChargeDetailUnbilled.DisplayList).SchemaRef
+        Dim sc As Schema.View.VendorInvoiceCallChargeDetailUnbilled = (New Unique.CAIRS.Common.Display.Keys.VendorInvoiceCallChargeDetailUnbilled.DisplayList).SchemaRef
         Dim staticFilter As New Search.Group(Search.SearchOperator.And)
-        staticFilter.AddItemToSearch(New Item(sc.Fn(sc.fld.Phone_Number, False), "=", m_currentPhoneNumber, System.Data.DbType.String, "", Search.SimpleSqlFunctionType.None))
+        staticFilter.AddItemToSearch(New Item(sc.Fn(VendorInvoiceImportedChargeDetailAll.Fields.Item_Number_or_Name, False), "=", m_currentPhoneNumber, System.Data.DbType.String, "", Search.SimpleSqlFunctionType.None))
         ' Unbilled means no invoice number: rows must match the phone number and have a null
         ' Invoice_Number.
-        staticFilter.AddItemToSearch(Search.Item.NewIsNullSearch(sc.Fn(sc.fld.Invoice_Number, False), True))
+        staticFilter.AddItemToSearch(Search.Item.NewIsNullSearch(sc.Fn(VendorInvoiceImportedChargeDetailAll.Fields.Invoice_Number, False), True))
 
         Dim lstState As New List(Of UniqueModelStateItem)
         ' The fixed filter is passed to the controller as constant state under this key, not
@@ -148,9 +148,9 @@ Public Class FrmCellPhoneVendorCallCharge
         m_treeBilled = New UniqueGridTreeController(Me.grdBilledCalls.UltraGrid, usaName)
         m_treeBilled.UseSearchOnDemand = True
 
-        Dim sc As Schema.View.VendorInvoiceCallChargeDetailBilled = (New Common.Display.Keys.VendorInvoiceCallChargeDetailBilled.DisplayList).SchemaRef
+        Dim sc As Schema.View.VendorInvoiceCallChargeDetailBilled = (New Unique.CAIRS.Common.Display.Keys.VendorInvoiceCallChargeDetailBilled.DisplayList).SchemaRef
         Dim staticFilter As New Search.Group(Search.SearchOperator.And)
-        staticFilter.AddItemToSearch(New Item(sc.Fn(sc.fld.Phone_Number, False), "=", m_currentPhoneNumber, System.Data.DbType.String, "", Search.SimpleSqlFunctionType.None))
+        staticFilter.AddItemToSearch(New Item(sc.Fn(VendorInvoiceImportedChargeDetailAll.Fields.Item_Number_or_Name, False), "=", m_currentPhoneNumber, System.Data.DbType.String, "", Search.SimpleSqlFunctionType.None))
 
         Dim lstState As New List(Of UniqueModelStateItem)
         lstState.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", staticFilter))

@@ -103,7 +103,7 @@ Public Class FrmCellPhoneVendorCalls
 
     Private Sub LoadUnbilledAsync()
 
-        Dim d As DisplayItemBase
+        Dim d As Interfaces.DisplayItemBase(Of VendorImportCallDetailUnbilled)
         Dim schRef As VendorImportCallDetailUnbilled
 
         ' Drop the previous controller and detach its handler before anything else, so a reload,
@@ -126,11 +126,11 @@ Public Class FrmCellPhoneVendorCalls
         m_treeUnbilled = New UniqueGridTreeController(grdUnbilledCalls.UltraGrid, actionSet)
         m_treeUnbilled.UseSearchOnDemand = True
 
-        d = New ControlItems.VendorImportCallDetailUnbilled.DisplayList
+        d = New Unique.CAIRS.Common.Display.Keys.VendorImportCallDetailUnbilled.DisplayList
         schRef = d.SchemaRef
 
         Dim searchByGroup = New Group(SearchOperator.And)
-        searchByGroup.AddItemToSearch(New Item(schRef.Fn(VendorImportCallDetailUnbilled.Fields.CellPhoneNumber), "=", m_currentPhoneNumber, DbType.String))
+        searchByGroup.AddItemToSearch(New Item(schRef.Fn(VendorImportCallDetailAll.Fields.Extension), "=", m_currentPhoneNumber, DbType.String))
 
         'We are not setting up a search, this data is identified via optimizationInfo
         Dim constants = New List(Of UniqueModelStateItem)
@@ -157,7 +157,7 @@ Public Class FrmCellPhoneVendorCalls
 
     Private Sub LoadBilledAsync()
 
-        Dim d As DisplayItemBase
+        Dim d As Interfaces.DisplayItemBase(Of BillingPeriodImportedCalls)
         Dim schRef As BillingPeriodImportedCalls
 
         ' Same teardown as the unbilled grid, for the same reason.
@@ -176,11 +176,11 @@ Public Class FrmCellPhoneVendorCalls
         m_treeBilled = New UniqueGridTreeController(grdBilledCalls.UltraGrid, actionSet)
         m_treeBilled.UseSearchOnDemand = True
 
-        d = New ControlItems.VendorImportBilledCallDetail.DisplayList
+        d = New Unique.CAIRS.Common.Display.Keys.VendorImportBilledCallDetail.DisplayList
         schRef = d.SchemaRef
 
         Dim searchByGroup = New Group(SearchOperator.And)
-        searchByGroup.AddItemToSearch(New Item(schRef.Fn(BillingPeriodImportedCalls.Fields.CellPhoneNumber), "=", m_currentPhoneNumber, DbType.String))
+        searchByGroup.AddItemToSearch(New Item(schRef.Fn(BillingPeriodImportedCalls.Fields.Extension), "=", m_currentPhoneNumber, DbType.String))
 
         'We are not setting up a search, this data is identified via optimizationInfo
         Dim constants = New List(Of UniqueModelStateItem)

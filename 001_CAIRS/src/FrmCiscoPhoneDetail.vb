@@ -313,9 +313,9 @@ Partial Public Class FrmCiscoPhoneDetail
     ''' </summary>
     Private Sub LoadConnectivity(Optional ByVal afterSave As Boolean = False)
         If Not afterSave AndAlso Not m_tdmToCiscoDetails Is Nothing AndAlso m_tdmToCiscoDetails.UpdateAssignmentRecord Then
-            Me.cntConnectivity.LoadByRecordGuidAsync(m_tdmToCiscoDetails.TdmData.ConfiguredSetDevice.GUID, Unique.CAIRS.Common.Schema.Assignment.Fields.equip_used_assign_num, Me.GuidFieldValue, Unique.CAIRS.Common.Schema.Assignment.Fields.individual_assignment_num)
+            Me.cntConnectivity.LoadByRecordGuidAsync(m_tdmToCiscoDetails.TdmData.ConfiguredSetDevice.GUID, Unique.CAIRS.Common.Schema.Assignment.Fields.SetGUID, Me.GuidFieldValue, Unique.CAIRS.Common.Schema.Assignment.Fields.CiscoSetGUID)
         Else
-            Me.cntConnectivity.LoadByRecordGuidAsync(Me.GuidFieldValue, Unique.CAIRS.Common.Schema.Assignment.Fields.individual_assignment_num, Guid.Empty, Nothing)
+            Me.cntConnectivity.LoadByRecordGuidAsync(Me.GuidFieldValue, Unique.CAIRS.Common.Schema.Assignment.Fields.CiscoSetGUID, Guid.Empty, Nothing)
         End If
     End Sub
 #End Region

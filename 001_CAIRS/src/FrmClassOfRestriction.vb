@@ -37,7 +37,7 @@ Partial Public Class FrmClassOfRestriction
 
 	Private Sub m_treeController_AfterRowAdded(sender As Object, e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
 		' New rows are tied to the switch that the list was searched for.
-		e.rowManagerForNewRow.UpdateFieldIfFound(Table.SwitchClassOfRestriction.Fields.SwitchGuid.ToString, m_treeController.PrimarySearchGuid)
+		e.rowManagerForNewRow.UpdateFieldIfFound(Schema.SwitchClassOfRestriction.Fields.SwitchGuid.ToString, m_treeController.PrimarySearchGuid)
 	End Sub
 
 	Protected Overrides Function DoSave() As Boolean
@@ -47,7 +47,7 @@ Partial Public Class FrmClassOfRestriction
 		End If
 
 		' The header is reset only after a successful save. A failed save leaves it unchanged.
-		Me.TreeController.m_ultraGridControl.Rows.Band.Columns(Table.SwitchClassOfRestriction.Fields.CLASS_RESTRICT_ALL.ToString).Header.Caption = Me.m_actionSet.CustomCaption
+		Me.TreeController.m_ultraGridControl.Rows.Band.Columns(Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString).Header.Caption = Me.m_actionSet.CustomCaption
 
 		Return retBool
 	End Function

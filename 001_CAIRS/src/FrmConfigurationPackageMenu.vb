@@ -58,7 +58,7 @@ Partial Public Class FrmConfigurationPackageMenu
 
         Dim sg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[And])
 
-        sg.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.ConfigurationPackage.Fields.ProductGroupCode.ToString, "=", Me.DisplayOptionForForm, System.Data.DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        sg.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.ConfigurationPackage.Fields.Package_Type.ToString, "=", Me.DisplayOptionForForm, System.Data.DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         customSearch.Add(New Unique.Utilities.UniqueModelStateItem("SearchController_SearchGroup", sg, System.Data.DbType.Object, False))
     End Sub
@@ -133,7 +133,7 @@ Partial Public Class FrmConfigurationPackageMenu
     Protected Overrides Sub LoadTreeData_AddModelStateKeysForParentAndChildBand(ByVal customSearch As List(Of Unique.Utilities.UniqueModelStateItem))
         Dim sg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[And])
 
-        sg.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.ConfigurationPackage.Fields.ProductGroupCode.ToString, "=", Me.DisplayOptionForForm, System.Data.DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        sg.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.ConfigurationPackage.Fields.Package_Type.ToString, "=", Me.DisplayOptionForForm, System.Data.DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         customSearch.Add(New Unique.Utilities.UniqueModelStateItem("SearchController_SearchGroup", sg, System.Data.DbType.Object, False))
     End Sub

@@ -117,9 +117,9 @@ Public Class FrmConfiguredItemAccountAssocDetail
 
         Dim tGrp As New Unique.Utilities.Search.Group
         ' Both RegionType exclusions go into one search group passed to the list load.
-        tGrp.AddItemToSearch(New Item(ConfiguredItemByAccount.Fields.RegionType.ToString(), "<>", CByte(9), System.Data.DbType.Byte))
+        tGrp.AddItemToSearch(New Item(ConfiguredItemByAccount.Fields.ItemTypeValue.ToString(), "<>", CByte(9), System.Data.DbType.Byte))
 
-        tGrp.AddItemToSearch(New Item(ConfiguredItemByAccount.Fields.RegionType.ToString(), "<>", CByte(8), System.Data.DbType.Byte))
+        tGrp.AddItemToSearch(New Item(ConfiguredItemByAccount.Fields.ItemTypeValue.ToString(), "<>", CByte(8), System.Data.DbType.Byte))
 
         Dim mc_listModel As New List(Of UniqueModelStateItem)
         ' The group is passed as a constant under the "SearchController_SearchGroup" key.
@@ -181,10 +181,10 @@ Public Class FrmConfiguredItemAccountAssocDetail
 
             tEditHelper.InitFillAccountingEntryInfoObject()
             Dim tAcct As New Unique.CAIRS.Common.Schema.BillingAccount
-            tEditHelper.FillAccountingEntryInfo.BillingAccountGuid = GuidHelper.ObjectToGuid(tParent.Item(tAcct.Fn(BillingAccount.Fields.billingaccountguid)))
-            tEditHelper.FillAccountingEntryInfo.IncludeOneTime = CBool(tParent.Item(tAcct.Fn(BillingAccount.Fields.include_one_time)))
-            tEditHelper.FillAccountingEntryInfo.IncludeRecurring = CBool(tParent.Item(tAcct.Fn(BillingAccount.Fields.include_recurring)))
-            tEditHelper.FillAccountingEntryInfo.IncludeCalls = CBool(tParent.Item(tAcct.Fn(BillingAccount.Fields.include_calls)))
+            tEditHelper.FillAccountingEntryInfo.BillingAccountGuid = GuidHelper.ObjectToGuid(tParent.Item(tAcct.Fn(BillingAccount.Fields.GUID)))
+            tEditHelper.FillAccountingEntryInfo.IncludeOneTime = CBool(tParent.Item(tAcct.Fn(BillingAccount.Fields.Allow_One_Time_Charges)))
+            tEditHelper.FillAccountingEntryInfo.IncludeRecurring = CBool(tParent.Item(tAcct.Fn(BillingAccount.Fields.Allow_Recurring_Charges)))
+            tEditHelper.FillAccountingEntryInfo.IncludeCalls = CBool(tParent.Item(tAcct.Fn(BillingAccount.Fields.Allow_Call_Charges)))
         End If
 
 

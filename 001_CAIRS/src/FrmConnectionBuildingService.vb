@@ -24,14 +24,14 @@ Public Class FrmConnectionBuildingService
         ' Rows without a ConnectionPath column are group rows and open the group screen. Other
         ' rows are path rows and open the path details. Either value must hold a Guid, or CType
         ' throws.
-        If Not rowManager.ColumnExists(TerminalAppearanceList.Fields.ConnectionPath.ToString) Then
+        If Not rowManager.ColumnExists(TerminalAppearanceList.Fields.ConnectionPathGUID.ToString) Then
             Dim relatedGUID As Object = rowManager.RelatedDataRow(TerminalAppearanceList.Fields.ConnectionGUID.ToString)
 
             Dim ConnectionGroups As New FrmConnectionGroupMain(Nothing, 0L, Nothing)
 
             ConnectionGroups.ShowForm(CType(relatedGUID, Guid))
         Else
-            Dim relatedGUID As Object = rowManager.RelatedDataRow(TerminalAppearanceList.Fields.ConnectionPath.ToString)
+            Dim relatedGUID As Object = rowManager.RelatedDataRow(TerminalAppearanceList.Fields.ConnectionPathGUID.ToString)
 
             Dim pathDetailsForm As New Frm_ConnectionPathDetailsMain(Nothing, False)
 
@@ -53,7 +53,7 @@ Public Class FrmConnectionBuildingService
         Dim connNumBandServerSummaryLevel As ZenleMexBand = controller.PrimaryBand.AddChildBand(New UniqueActionSet("TerminalConnectionPath.LIST.ByTerminal.Summary", Nothing, Nothing, Nothing, Nothing, Nothing), False)
         connNumBandServerSummaryLevel.BandCaption = "Connection Path Ranges"
         connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.TerminalGUID), "GUID"))
-        connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.ModuleGUID), "ConnectionGUID"))
+        connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.ConnectionGUID), "ConnectionGUID"))
         connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.TermAppearance)))
         connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.OE_ConnectionNumber)))
 

@@ -32,7 +32,7 @@ Public Class FrmConnectionConnectivityReport
 		Else
 			Dim setRecordHelper As New FrmSetManagementList.EditRecordHelper
 			setRecordHelper.LoadDataNeededForShow(CType(setGuid, System.Guid), Me)
-			setRecordHelper.ShowSetRecordFromSettings()
+			setRecordHelper.ShowSetRecordFromSettings(Nothing)
 		End If
 	End Sub
 
@@ -52,7 +52,7 @@ Public Class FrmConnectionConnectivityReport
 		Dim schema As New Unique.CAIRS.Common.Schema.View.ConnectivityReportView
 
 		With result
-			.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.Dedicated_Plant_ID), "=", searchGuid))
+			.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.Dedicated_Plant_ID), "=", searchGuid, DbType.Guid))
 		End With
 
 		Return result

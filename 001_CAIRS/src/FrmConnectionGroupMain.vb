@@ -62,12 +62,12 @@ Public Class FrmConnectionGroupMain
             Select Case p_column.Key
                 ' Clicking either parent column opens the parent record. Clicking any other column
                 ' opens the child.
-                Case errorSchema.Fn(Schema.MergeMismatchError.Fields.ParentStatus), errorSchema.Fn(Schema.MergeMismatchError.Fields.ParentDescription)
-                    displayColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.ParentDescription)
-                    idColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.ParentGuid)
+                Case errorSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name), errorSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)
+                    displayColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)
+                    idColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)
                 Case Else
-                    displayColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.ChildDescription)
-                    idColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.ChildGuid)
+                    displayColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)
+                    idColumnName = errorSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)
             End Select
             p_row = e.Row
             recordGuid = GuidHelper.ObjectToGuid(p_row.GetCellValue(idColumnName))
@@ -79,26 +79,26 @@ Public Class FrmConnectionGroupMain
             ' The display text picks the editor, so it must match AssignmentTypeAsString exactly.
             ' Any other text falls through to the base double-click handling.
             Select Case value
-                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.Segment)
+                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.Circuit)
                     Dim connectionForm As New Frm_SettingsSegmentMain(Nothing, 1, Nothing, Nothing)
                     ' The editor is disposed only when ShowForm returns False. On True it stays
                     ' open.
                     If Not connectionForm.ShowForm(recordGuid) Then
                         connectionForm.Dispose()
                     End If
-                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.Set)
+                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.Set_Device)
                     Dim connectionForm As New FrmSetManagementList.EditRecordHelper
                     ' If the set record cannot be loaded, nothing is shown.
                     If Not connectionForm.LoadDataNeededForShow(recordGuid, Me) Then
                         Return
                     End If
                     connectionForm.ShowSetRecordFromSettings(AddressOf SetMainCallback)
-                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.CiscoPhoneLine)
+                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.Cisco_Device)
                     Dim connectionForm As New FrmCiscoPhoneMain(Nothing, 0, Nothing)
                     If Not connectionForm.ShowForm(recordGuid) Then
                         connectionForm.Dispose()
                     End If
-                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.AS5300)
+                Case AssignmentList.AssignmentTypeAsString(AssignmentList.AssignmentType.AS5300_Device)
                     Dim connectionForm As New FrmAS5300Main(Nothing, 0, Nothing)
                     If Not connectionForm.ShowForm(recordGuid) Then
                         connectionForm.Dispose()
@@ -542,7 +542,7 @@ Public Class FrmConnectionGroupMain
         RelatedActions.AddActionClass(New ConnectionPath, "Connection Path")
         RelatedActions.AddActionClass(New Unique.CAIRS.Common.Actions.Connectivity, "Connectivity")
         RelatedActions.AddActionClass(New TerminalConnection, "Terminal Report")
-        RelatedActions.AddActionItemKey(New TerminalConnectionPath, "Terminal Appearances", ActionTypes.Detail_Add, ActionInterfaceTypes.ActionsAllDominoUIAPI)
+        RelatedActions.AddActionItemKey(New TerminalConnectionPath, "Terminal Appearances", ActionTypes.InsertKey, ActionInterfaceTypes.Basic_Actions)
 
         FrmActivityLogByRecord.RelatedActionsAdd(RelatedActions)
 

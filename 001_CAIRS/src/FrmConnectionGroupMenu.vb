@@ -56,11 +56,11 @@ Public Class FrmConnectionGroupMenu
         ' instance, so two separate action groups are registered.
         Dim settingsGroup As New ControlUtilities.Generic.UniqueActionSet(New Actions.ConnectionType, "Manage Connection Types")
         settingsGroup.ImageForBanner = My.Resources.Images.Connections_configuration_24
-        myListFormHelper.ActionItems.CustomActionGroups.Add(New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionGroup(settings:=settingsGroup, actionLevel:=3))
+        myListFormHelper.ActionItems.CustomActionGroups.Add(New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionGroup(settingsGroup, 3))
 
         settingsGroup = New ControlUtilities.Generic.UniqueActionSet(New Actions.PathUsage, "Manage Path Usage")
         settingsGroup.ImageForBanner = My.Resources.Images.Connections_configuration_24
-        myListFormHelper.ActionItems.CustomActionGroups.Add(New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionGroup(settings:=settingsGroup, actionLevel:=4))
+        myListFormHelper.ActionItems.CustomActionGroups.Add(New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionGroup(settingsGroup, 4))
 
         myListFormHelper.ShowAllViews = True
         myListFormHelper.IncludeSimpleView = True
@@ -130,7 +130,7 @@ Public Class FrmConnectionGroupMenu
                 Exit Sub
             End If
 
-            Dim isSuccessful As Boolean = WinController.TransferControl(modularState, Me, showSuccessMessages:=True)
+            Dim isSuccessful As Boolean = WinController.TransferControl(modularState, Me, True)
             If isSuccessful Then
                 If modularState.HashTable.Contains("Notification_Message") Then
                     DisplayMessage.ShowMessage(modularState.HashTable("Notification_Message").ToString(), MsgBoxStyle.Information, Nothing)

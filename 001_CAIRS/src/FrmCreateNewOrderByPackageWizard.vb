@@ -378,7 +378,7 @@ Public Class FrmCreateNewOrderByPackageWizard
                         ' at the enum default, and FillInsertBeginData reads it only for Set
                         ' Device.
                         If m_newPackageType = Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageType.Set_Device Then
-                            Dim strDevtype As String = ugr.Cells.Item(Unique.CAIRS.Common.Schema.View.ListAllDeviceNumbers.Fields.Dev_Type.ToString).Value
+                            Dim strDevtype As String = ugr.Cells.Item(Unique.CAIRS.Common.Schema.View.ListAllDeviceNumbers.Fields.Phone_Type.ToString).Value
                             ' "AS5300" and "Cisco" map to their own kinds; any other device type
                             ' is treated as a plain set device.
                             Select Case strDevtype
@@ -573,9 +573,9 @@ Public Class FrmCreateNewOrderByPackageWizard
         Dim GroupPackageSiteOrOrg As Unique.Utilities.Search.Group = New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
         'View fields collection for this grid
         Dim strViewFieldsCollection As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.SiteGUID.ToString
-        Dim strAllOrgFieldsCollection1 As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.All_Organization_Flag.ToString
+        Dim strAllOrgFieldsCollection1 As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Limit_By_Site.ToString
         Dim strViewFieldsCollection1 As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.OrganizationGUID.ToString
-        Dim strAllSiteFieldsCollection As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.All_Site_Flag.ToString
+        Dim strAllSiteFieldsCollection As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Limit_By_Organization.ToString
         Dim PackageGUIDPackageType As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Package_Type.ToString
         Dim PackageTypeParticularAction As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Package_Action.ToString
         Dim strViewFieldPackagesRequested As String = Unique.CAIRS.Common.Schema.View.PackageOrderSelectionList.Fields.Quantity_To_Create.ToString
@@ -633,8 +633,8 @@ Public Class FrmCreateNewOrderByPackageWizard
 
         cboAction.Items.Clear()
         pAction = ManageWizardMoveNext_PackageType_AddPackageActionItem(Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageAction.New_Service)
-        ManageWizardMoveNext_PackageType_AddPackageActionItem(Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageAction.Move)
-        ManageWizardMoveNext_PackageType_AddPackageActionItem(Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageAction.Upgrade)
+        ManageWizardMoveNext_PackageType_AddPackageActionItem(Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageAction.Change_Existing_Service)
+        ManageWizardMoveNext_PackageType_AddPackageActionItem(Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageAction.Disconnect_Service)
         cboAction.SelectedItem = pAction
         searchAssignmentList.BannerLabelText = "Select existing services"
         searchAssignmentList.ShowSearchOptions = False
@@ -861,7 +861,7 @@ Public Class FrmCreateNewOrderByPackageWizard
             modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.OrganizationGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)
         End If
         If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)) = False Then
-            modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.Subscriber_Profile_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
+            modelDataRequest.HashTable.Item(schemaAuthCode.Fn(Unique.CAIRS.Common.Schema.AuthorizationCode.Fields.SubscriberGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
         End If
         PackageActionOrTypeUpdated__LoadData(modelDataRequest)
     End Sub
@@ -891,7 +891,7 @@ Public Class FrmCreateNewOrderByPackageWizard
             modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.OrganizationGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.OrganizationGUID)
         End If
         If GuidHelper.IsGuidValueEmpty(Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)) = False Then
-            modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Subscriber_Profile_Guid, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
+            modelDataRequest.HashTable.Item(DisplayData.Fn(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.SubscriberGUID, False)) = Me.FieldValueInProject(Unique.CAIRS.Common.Schema.WorkProject.Fields.SubscriberGUID)
         End If
         PackageActionOrTypeUpdated__LoadData(modelDataRequest)
     End Sub

@@ -48,7 +48,7 @@ Public Class FrmCustomFieldDetails
 
         ' Assumes the display table holds at least one row. Only drop-down fields show the values
         ' grid; other types hide it.
-        If CType(amcDetails.DisplayTable.Rows(0)(WorkFlowCustomField.Fields.DataTypeId), Integer) = Constants.StandardCodeKey.DropDownList Then
+        If CType(amcDetails.DisplayTable.Rows(0)(WorkFlowCustomField.Fields.DataTypeId), Integer) = WorkFlowCustomField.Type.Dropdown Then
             Me.GridControl1.Visible = True
             Me.GridSearchControl1.Visible = True
             ' Each call builds a new controller and replaces any earlier one, so TreeController is
@@ -124,7 +124,7 @@ Public Class FrmCustomFieldDetails
         If e.Cell.Column.ToString = WorkFlowCustomField.Fields.DataTypeId.ToString Then
             ' Changing the type to drop-down reloads the details, which creates the values grid
             ' for this record.
-            If CType(e.Cell.Value.ToString, Integer) = Constants.StandardCodeKey.DropDownList Then
+            If CType(e.Cell.Value.ToString, Integer) = WorkFlowCustomField.Type.Dropdown Then
                 LoadDetails_AfterLoad(m_recGUID)
             End If
         End If

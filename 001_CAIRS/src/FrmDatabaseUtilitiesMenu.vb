@@ -340,7 +340,7 @@ Public Class FrmDatabaseUtilitiesMenu
             If limitScope Then
                 ' The key is the text of the UserActivityLog effective date field name, not a free
                 ' label.
-                modelAction.HashTable.Add(Unique.CAIRS.Common.Schema.UserActivityLog.Fields.UserActivityLog_EffectiveDate.ToString(), dateSelection.DateTimeSelected)
+                modelAction.HashTable.Add(Unique.CAIRS.Common.Schema.UserActivityLog.Fields.Activity_Date.ToString(), dateSelection.DateTimeSelected)
             End If
 
         ElseIf modelAction.ActionKey = "BillingAccount.UPDATE.BillingEndDate" Then
@@ -423,13 +423,13 @@ Public Class FrmDatabaseUtilitiesMenu
             ' "Value" unset.
             Select Case repairType
                 Case "Summarize Calls and Move to Charge and Transfer tables"
-                    modelAction.HashTable("Value") = Unique.DTO.Table.CESRepairQueue.RepairType.SummarizeByNumber
+                    modelAction.HashTable("Value") = Unique.DTO.Table.CESRepairQueue.RepairType.SummarizeAndTransferCalls
                 Case "Recreate BillingPeriodImportedTransfer records."
                     ' Both recreate options send the same repair type; "ReturnValue" is the only
                     ' thing that tells them apart.
-                    modelAction.HashTable("Value") = Unique.DTO.Table.CESRepairQueue.RepairType.ReCreateImportedTransferRecords
+                    modelAction.HashTable("Value") = Unique.DTO.Table.CESRepairQueue.RepairType.RelinkBillingPeriodImportedTransfer
                 Case "Delete and Recreate BillingPeriodImportedTransfer records (with data loss)."
-                    modelAction.HashTable("Value") = Unique.DTO.Table.CESRepairQueue.RepairType.ReCreateImportedTransferRecords
+                    modelAction.HashTable("Value") = Unique.DTO.Table.CESRepairQueue.RepairType.RelinkBillingPeriodImportedTransfer
                     ' True marks the delete-and-recreate variant that the option text says loses
                     ' data.
                     modelAction.HashTable("ReturnValue") = True

@@ -130,7 +130,7 @@ Public Class FrmDigitsToAddMenu
 #End Region
 #Region "Related Action Info"
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
-        Dim ourGroup As IActionSecurityGroup
+        Dim ourGroup As Unique.Utilities.Menu.IActionSecurityGroup
         ourGroup = New Common.Actions.ActionSecurityGroup(New Common.Actions.UCE_DigitsToAdd)
         Return ourGroup
     End Function

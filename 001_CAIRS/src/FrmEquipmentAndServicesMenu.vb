@@ -150,9 +150,9 @@ Public Class FrmEquipmentAndServicesMenu
 
         Dim r As String = ""
 
-        If DisplayOptionForForm = CAIRSMenuListForm.FormDisplayOption.ShowForEquipment Then
+        If DisplayOptionForForm = FormDisplayOption.ShowForEquipment Then
             r = "Equipment"
-        ElseIf DisplayOptionForForm = CAIRSMenuListForm.FormDisplayOption.ShowForServices Then
+        ElseIf DisplayOptionForForm = FormDisplayOption.ShowForServices Then
             r = "Service"
         End If
 
@@ -257,7 +257,7 @@ Public Class FrmEquipmentAndServicesMenu
                 Return
         End Select
         Dim newGroup As New Group(SearchOperator.And)
-        Dim fieldName As String = Unique.CAIRS.Common.Schema.View.BaseEquipmentAndServicesBelowSafetyStockLevel.Fields.IsService.ToString
+        Dim fieldName As String = Unique.CAIRS.Common.Schema.View.BaseEquipmentAndServicesBelowSafetyStockLevel.Fields.Is_Service_Type.ToString
 
         newGroup.AddItemToSearch(New Item(fieldName, "=", IsServiceType, DbType.Boolean))
 
@@ -344,7 +344,7 @@ Public Class FrmEquipmentAndServicesMenu
         If HideAdvancedOptions Then Return
 
         If m_Settings.ActionItems.Delete IsNot Nothing Then
-            SetDeleteAction(False)
+            SetActionEnabled(m_Settings.ActionItems.Delete.Key, False)
         End If
     End Sub
 
@@ -422,7 +422,7 @@ Public Class FrmEquipmentAndServicesMenu
         Get
             ' Any menu item that is not explicitly ShowForEquipment counts as a service, and so
             ' does a missing menu item. Service is the default, not equipment.
-            If p_menuItem IsNot Nothing AndAlso p_menuItem.FormDisplayOption = CAIRSMenuListForm.FormDisplayOption.ShowForEquipment Then
+            If p_menuItem IsNot Nothing AndAlso p_menuItem.FormDisplayOption = FormDisplayOption.ShowForEquipment Then
                 Return False
             End If
             Return True
@@ -439,7 +439,7 @@ Public Class FrmEquipmentAndServicesMenu
                 Return
             Case "EquipmentServiceItem.LIST"
                 ' The flag is True only when the form shows services.
-                Dim mainForm As New FrmEquipmentAndGlobalServicesGlobalChangeMain(AddressOf CallBack, (DisplayOptionForForm = CAIRSMenuListForm.FormDisplayOption.ShowForServices))
+                Dim mainForm As New FrmEquipmentAndGlobalServicesGlobalChangeMain(AddressOf CallBack, (DisplayOptionForForm = FormDisplayOption.ShowForServices))
                 mainForm.ShowForm()
                 Return
         End Select

@@ -60,7 +60,7 @@ Public Class FrmImportBillingFundedProgramMain
     Private Shared Function GetSettings(displayOption As Long) As ToolHelper
         Dim ret As New ToolHelper("Funded Program Import Template", displayOption)
 
-        ret.HideDefaultSaveAndNewAction() = True
+        ret.HideDefaultSaveAndNewAction = True
 
         ret.BeginNewGroup()
         ret.AddButtonTool(CustomKeys.ActionSelectModelFile, "Select Model File", My.Resources.Images.Bill_Setup_32, RibbonToolSize.Large, False, Nothing, False, True, -1)
@@ -128,9 +128,9 @@ Public Class FrmImportBillingFundedProgramMain
 
         Dim p_settings As New UniqueActionSet("BillingFundedProgramImportTemplateMain.LIST.RecentErrors", Nothing, Nothing, Nothing, Nothing, "Last Import Errors")
         Dim tips As New ToolHelper("Last Import Errors", 0)
-        tips.HideDefaultDeleteAction() = True
-        tips.HideDefaultSaveAndCloseAction() = True
-        tips.HideDefaultSaveAndNewAction() = True
+        tips.HideDefaultDeleteAction = True
+        tips.HideDefaultSaveAndCloseAction = True
+        tips.HideDefaultSaveAndNewAction = True
         Dim defaultForm As New FrmGenericListMain(tips, p_settings)
 
         Dim modelState As New List(Of UniqueModelStateItem)

@@ -91,8 +91,8 @@ Public Class FrmImportedRejectedCallsMenu
             ' The row's columns are looked up by the unbilled-by-account schema names, so the
             ' selected row must carry CallEvent and AccountFK columns under those names.
             Dim tempSchema As New Schema.View.ImportedCallRecordUnbilledByAccount
-            Dim columnNameExtension As String = tempSchema.Fn(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.CallEvent)
-            Dim columnNameAccount As String = tempSchema.Fn(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.AccountFK)
+            Dim columnNameExtension As String = tempSchema.Fn(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.Extension)
+            Dim columnNameAccount As String = tempSchema.Fn(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.BACGUID)
             Dim tempAccountFK As Guid = GuidHelper.ObjectToGuid(row.Cells(columnNameAccount).Value)
             Dim tempExt As String = row.Cells(columnNameExtension).Value.ToString
             Dim frm As New FrmMissingUnbilledCallRecordAccountMain
@@ -127,12 +127,12 @@ Public Class FrmImportedRejectedCallsMenu
         ElseIf inputRow.Cells.Exists(Schema.View.DynamicEnhancedBilledVendorCallRejected.Fields.WirelessNumber.ToString) Then
             Dim tempDisplay As New Display.Keys.DynamicEnhancedBilledVendorCallRejected.DisplayList
             Return inputRow.Cells(Schema.View.DynamicEnhancedBilledVendorCallRejected.Fields.WirelessNumber.ToString).Value.ToString
-        ElseIf inputRow.Cells.Exists(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.CallEvent.ToString) Then
+        ElseIf inputRow.Cells.Exists(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.Extension.ToString) Then
             Dim tempDisplay As New Display.Keys.ImportedCallRecordUnbilledByAccount.DisplayList
-            Return inputRow.Cells(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.CallEvent.ToString).Value.ToString
-        ElseIf inputRow.Cells.Exists(Schema.View.ImportedCallRecordBilledByAccount.Fields.CallEvent.ToString) Then
+            Return inputRow.Cells(Schema.View.ImportedCallRecordUnbilledByAccount.Fields.Extension.ToString).Value.ToString
+        ElseIf inputRow.Cells.Exists(Schema.View.ImportedCallRecordBilledByAccount.Fields.Extension.ToString) Then
             Dim tempDisplay As New Display.Keys.ImportedCallRecordBilledByAccount.DisplayList
-            Return inputRow.Cells(Schema.View.ImportedCallRecordBilledByAccount.Fields.CallEvent.ToString).Value.ToString
+            Return inputRow.Cells(Schema.View.ImportedCallRecordBilledByAccount.Fields.Extension.ToString).Value.ToString
         End If
         Return Nothing
     End Function

@@ -217,15 +217,15 @@ Public Class FrmListCustomization
         ' Caption is placed first so the readable name leads each properties row.
         captionColumn = targetDt.Columns.Add("Caption", GetType(String))
         captionColumn.SetOrdinal(0)
-        Dim widthOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Width, False)).Ordinal
+        Dim widthOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Width, False)).Ordinal
         Dim displayKeyOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.DisplayKey, False)).Ordinal
-        Dim columnNameOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Name, False)).Ordinal
+        Dim columnNameOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Field_Name, False)).Ordinal
         Dim tableNameOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Table_Name, False)).Ordinal
         Dim readonlyOrdinal As Integer = -1    ' Default never alter visiblity of static column
         If ds.HasReadOnlyField Then
             readonlyOrdinal = targetDt.Columns(ds.FnReadOnly).Ordinal
         End If
-        Dim visibleInLayoutOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Visible_in_Layout, False)).Ordinal
+        Dim visibleInLayoutOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Visible, False)).Ordinal
         Dim positionOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Position, False)).Ordinal
         Dim hiddenInSearchOrdinal As Integer = targetDt.Columns(ds.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Hidden_in_Search, False)).Ordinal
 
@@ -407,7 +407,7 @@ Public Class FrmListCustomization
             WinController.TransferControl(m_modelProfile)
             profileDs = CType(m_modelProfile.HashTable("DataSet"), DataSet)
             profileDt = profileDs.Tables(0)
-            Dim profileName As String = Unique.CAIRS.Common.Schema.Profile.Fields.name.ToString
+            Dim profileName As String = Unique.CAIRS.Common.Schema.Profile.Fields.Profile_Name.ToString
             Dim column As DataColumn
             For Each column In profileDt.Columns
                 ' Only the profile name column stays visible in the profile grid.
@@ -460,14 +460,14 @@ Public Class FrmListCustomization
     ''' </summary>
     Private Sub m_ultraCustomize_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles m_ultraProperties.AfterCellUpdate
         Dim columnName As String = e.Cell.Column.Key
-        Dim originalName As String = CType(e.Cell.Row.Cells(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Name.ToString).Value, String)
+        Dim originalName As String = CType(e.Cell.Row.Cells(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Field_Name.ToString).Value, String)
         Dim column As Infragistics.Win.UltraWinGrid.UltraGridColumn = _
             Me.m_ultraLayout.Rows.Band.Columns(originalName)
         Select Case columnName
-            Case Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Visible_in_Layout.ToString
+            Case Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Visible.ToString
                 Dim visible As Boolean = CBool(e.Cell.Value)
                 column.Hidden = Not visible
-            Case Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Width.ToString
+            Case Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Width.ToString
                 Dim width As Integer
                 Try
                     ' A width that does not convert to Integer is ignored, and the layout column
@@ -614,7 +614,7 @@ Public Class FrmListCustomization
         Dim readonlyColumn As Infragistics.Win.UltraWinGrid.UltraGridColumn = _
             gridColumns(schema.FnReadOnly)
         Dim columnNameColumn As Infragistics.Win.UltraWinGrid.UltraGridColumn = _
-            gridColumns(schema.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Name, False))
+            gridColumns(schema.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Field_Name, False))
         Dim myRowEnmr As Infragistics.Win.UltraWinGrid.RowEnumerator = Me.m_ultraProperties.Rows.GetEnumerator
         While myRowEnmr.MoveNext()
             Dim myRow As Infragistics.Win.UltraWinGrid.UltraGridRow = myRowEnmr.Current()
@@ -640,7 +640,7 @@ Public Class FrmListCustomization
         Dim hiddenInSearchColumn As Infragistics.Win.UltraWinGrid.UltraGridColumn = _
             gridColumns(schema.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Hidden_in_Search, False))
         Dim columnNameColumn As Infragistics.Win.UltraWinGrid.UltraGridColumn = _
-            gridColumns(schema.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Column_Name, False))
+            gridColumns(schema.Fn(Unique.CAIRS.Common.Schema.BaseDisplayCustomization.Fields.Field_Name, False))
         Dim myRowEnmr As Infragistics.Win.UltraWinGrid.RowEnumerator = Me.m_ultraProperties.Rows.GetEnumerator
         While myRowEnmr.MoveNext()
             Dim myRow As Infragistics.Win.UltraWinGrid.UltraGridRow = myRowEnmr.Current()

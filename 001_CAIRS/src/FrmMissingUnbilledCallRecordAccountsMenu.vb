@@ -118,7 +118,7 @@ Public Class FrmMissingUnbilledCallRecordAccountsMenu
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         ' Column keys come from the schema through Fn, so they follow the schema's field names.
         Dim Schema As New Common.Schema.View.MissingUnbilledCallRecordAccounts()
-        Dim maxCallRecordID As String = Schema.Fn(Fields.MaxCallRecordID)
+        Dim maxCallRecordID As String = Schema.Fn(Fields.Extension)
         Dim siteGUID As String = Schema.Fn(Fields.SiteGUID)
         Dim yearMonth As String = Schema.Fn(Fields.Year_Month)
         ' The value passed on as the extension is read from the MaxCallRecordID column.

@@ -46,8 +46,8 @@ Public Class FrmOfficeHuntGroupList
             .ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem("OfficeHuntGroup.SELECT", -1, Nothing)
             .ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("OfficeHuntGroup.UPDATE", -1, Nothing)
             ' Columns offered for grouping the list.
-            .ViewList.Add(Unique.CAIRS.Common.Schema.OfficeHuntGroup.Fields.CustomerGUID.ToString())
-            .ViewList.Add(Unique.CAIRS.Common.Schema.OfficeHuntGroup.Fields.ServiceProviderGUID.ToString())
+            .ViewList.Add(Unique.CAIRS.Common.Schema.OfficeHuntGroup.Fields.SiteGUID.ToString())
+            .ViewList.Add(Unique.CAIRS.Common.Schema.OfficeHuntGroup.Fields.SwitchGUID.ToString())
         End With
         Return listFormHelper
     End Function
@@ -63,7 +63,7 @@ Public Class FrmOfficeHuntGroupList
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim detailForm = New FrmOfficeHuntGroup(AddressOf CallBack, CAIRSMenuForm.CommonFormDisplayOptions.ShowAll, "OfficeHuntGroup.INSERT.BEGIN", "OfficeHuntGroup.INSERT", "OfficeHuntGroup.SELECT", "OfficeHuntGroup.UPDATE", AddressOf ExecuteDeleteRecord, Nothing)
         'get the selected record _Guid of recory from row values
-        Dim _Guid As Guid = CType(row.Cells(Unique.CAIRS.Common.Schema.OfficeHuntGroup.Fields.OfficeHuntGroupID.ToString()).Value, Guid)
+        Dim _Guid As Guid = CType(row.Cells(Unique.CAIRS.Common.Schema.OfficeHuntGroup.Fields.GUID.ToString()).Value, Guid)
         ' The cell must hold a Guid; a null value makes the CType throw.
         detailForm.ShowForm(_Guid)
     End Sub

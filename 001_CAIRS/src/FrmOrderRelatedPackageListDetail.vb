@@ -55,7 +55,7 @@ Public Class FrmOrderRelatedPackageListDetail
             lstKeyPairs.Add(New Unique.Utilities.UniqueModelStateItem(WorkPackage.Fields.WorkOrderGUID.ToString, m_orderInfo.WorkOrderGUID, DbType.Guid, False))
 
             If MyBase.LoadList(lstKeyPairs) Then
-                Dim ColumnName As String = WorkPackageSelectionList.AdditionalFields.SelectedPackage.ToString
+                Dim ColumnName As String = WorkPackageSelectionList.AdditionalFields.Selected.ToString
                 Dim myBand As Infragistics.Win.UltraWinGrid.UltraGridBand = Me.m_treeController.PrimaryBand.GridBand
                 ' The column is hidden only if the loaded band has it, which avoids a
                 ' missing-column error.
@@ -106,7 +106,7 @@ Public Class FrmOrderRelatedPackageListDetail
         Dim dtPackages As DataTable = Me.m_treeController.PrimaryBand.PrimaryDataTable
 
         Dim dtPackagesToUpdate As DataTable = dtPackages.Clone
-        Dim keyColumName As String = WorkPackageSelectionList.AdditionalFields.SelectedPackage.ToString
+        Dim keyColumName As String = WorkPackageSelectionList.AdditionalFields.Selected.ToString
         Dim associatePackageColumnIDX As Integer = dtPackages.Columns(keyColumName).Ordinal
         For Each myRow As DataRow In dtPackages.Rows
             If CType(myRow(associatePackageColumnIDX), Boolean) Then
@@ -146,7 +146,7 @@ Public Class FrmOrderRelatedPackageListDetail
         rmApprovalDetailBand = treeController.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("WorkOrderProjectResourceApproval.LIST", Nothing, Nothing, Nothing, Nothing, Nothing), False)
         ' Links each package row to its resource approvals through PackageGUID, so a package shows
         ' only its own approvals.
-        rmApprovalDetailBand.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(WorkPackage.Fields.PackageGUID.ToString, schWorkPackageRMApprovalDetail.FnAdditional(WorkPackageRMApprovalDetailList.AdditionalFields.PackageGUID)))
+        rmApprovalDetailBand.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(WorkPackage.Fields.PackageGUID.ToString, schWorkPackageRMApprovalDetail.FnAdditional(WorkPackageRMApprovalDetailList.AdditionalFields.WorkPackageGUID)))
 
         rmApprovalDetailBand.BandCaption = "Resource Approval"
         rmApprovalDetailBand.BandCaptionVisible = Infragistics.Win.DefaultableBoolean.True
@@ -267,8 +267,8 @@ Public Class FrmOrderRelatedPackageListDetail
         ' Only top-level package rows open a related record.
         If (e.Row.Band Is Me.m_treeController.PrimaryBand.GridBand) Then
             Dim schPackage As New Common.Schema.View.WorkPackageList
-            Dim WorkPackageTypeColumName As String = schPackage.Fn(WorkPackageList.Fields.PackageTypeGUID, False)
-            Dim ActionTypeColumName As String = schPackage.Fn(WorkPackageList.Fields.ActionTypeGUID, False)
+            Dim WorkPackageTypeColumName As String = schPackage.Fn(WorkPackageList.Fields.Package_Type, False)
+            Dim ActionTypeColumName As String = schPackage.Fn(WorkPackageList.Fields.Package_Action, False)
             Dim GUIDColumName As String = schPackage.Fn(WorkPackageList.Fields.GUID, False)
 
             Dim PackageGUID As Guid = CType(e.Row.Cells(schPackage.Fn(WorkPackageList.Fields.GUID, False)).Value, Guid)
@@ -285,7 +285,7 @@ Public Class FrmOrderRelatedPackageListDetail
             End If
 
             ' The second argument is True when the order belongs to a project.
-            Dim myWorkOrderInfo As New Common.WorkOrderInfo(m_orderInfo.WorkOrderInfo, (m_orderInfo.ProjectGUID <> Guid.Empty))
+            Dim myWorkOrderInfo As New Common.WorkOrderInfo(m_orderInfo.bc, (m_orderInfo.ProjectGUID <> Guid.Empty))
             myWorkOrderInfo.PackageGUID = PackageGUID
             Dim myModelState As New Utilities.ModelState("WorkProjectPackageFields.LIST")
             myModelState.HashTable("GUID") = PackageGUID
@@ -299,7 +299,7 @@ Public Class FrmOrderRelatedPackageListDetail
                     DoubleClickPackage_Circuit(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
                 Case Common.Schema.ConfigurationPackage.PackageType.Set_Device
                     DoubleClickPackage_SetDevice(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
-                Case Common.Schema.ConfigurationPackage.PackageType.AuthCode
+                Case Common.Schema.ConfigurationPackage.PackageType.Authorization_Code
                     DoubleClickPackage_AuthCode(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
                 Case Common.Schema.ConfigurationPackage.PackageType.Cell_Phone
                     DoubleClickPackage_CellPhone(e.Row, schPackage, myWorkOrderInfo, CType(actionType, Common.Schema.ConfigurationPackage.PackageAction))
@@ -313,7 +313,7 @@ Public Class FrmOrderRelatedPackageListDetail
     End Sub
 
     Private Sub DoubleClickPackage__SetWorkOrderInfo(ByVal frmMain As FrmGenericEditMain, ByVal gridRow As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal schPackage As WorkPackageList, ByVal myWorkOrderInfo As Common.WorkOrderInfo, ByVal actionType As Common.Schema.ConfigurationPackage.PackageAction)
-        Dim WorkNumberColumName As String = schPackage.Fn(WorkPackageList.Fields.WorkOrderGUID, False)
+        Dim WorkNumberColumName As String = schPackage.Fn(WorkPackageList.Fields.OrderGUID, False)
         Dim WorkNameColumName As String = schPackage.Fn(WorkPackageList.Fields.Order_Number, False)
 
         Dim WorkOrderGUID As Guid = Utilities.GuidHelper.ObjectToGuid(gridRow.Cells(WorkNumberColumName).Value)
@@ -332,7 +332,7 @@ Public Class FrmOrderRelatedPackageListDetail
     ''' </summary>
     Private Sub DoubleClickPackage__LoadAndShowForm(ByVal frmMain As FrmGenericEditMain, ByVal recordGuid As Guid, ByVal actionType As Common.Schema.ConfigurationPackage.PackageAction, ByVal packageTypeRecordName As String)
         If recordGuid = Guid.Empty Then
-            If actionType = Common.Schema.ConfigurationPackage.PackageAction.Add Then
+            If actionType = Common.Schema.ConfigurationPackage.PackageAction.New_Service Then
                 If Not frmMain.ShowAddNewForm Then
                     frmMain.Dispose() : frmMain = Nothing
                     Return
@@ -442,7 +442,7 @@ Public Class FrmOrderRelatedPackageListDetail
                 frmHelper.WorkOrderNumber = WorkOrderNumber
 
                 If setMainObjID = Guid.Empty Then
-                    If actionType = Common.Schema.ConfigurationPackage.PackageAction.Add Then
+                    If actionType = Common.Schema.ConfigurationPackage.PackageAction.New_Service Then
                         frmHelper.ShowAddNewForm(AddressOf Me.SetMainCallback)
                     Else
                         DisplayMessage.ShowMessage(Me, "The set device related to this package has been deleted.", "Record not found", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Information, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)

@@ -703,7 +703,7 @@ Public Class FrmParent_WorkOrderMain
     End Sub
 
     Private Sub LaunchGeneralOrder()
-        Dim genOrder As New FrmProjectMain(Nothing, 0)
+        Dim genOrder As New FrmProjectMain(Nothing, 0, Nothing)
         ' The general order form is disposed when it cannot show the order, because nothing
         ' else holds it.
         If Not genOrder.ShowForm(DetailForm.WorkOrderClass.WorkOrderGUID, WorkPackage.Fields.WorkProjectGuid.ToString) Then
@@ -978,7 +978,7 @@ Public Class FrmParent_WorkOrderMain
     End Sub
     Private Sub ClickSubscriber()
         If m_frmDetails IsNot Nothing Then
-            Dim AMB As New FrmSubscriberMain(New Callback(AddressOf ReloadRecords), 2) With _
+            Dim AMB As New FrmSubscriberMain(New Callback(AddressOf ReloadRecords), 2, Nothing) With _
                 {.WorkOrderGUID = m_WorkOrderGUID, _
                 .WorkOrderNumber = m_WorkOrderNumber, _
                 .WorkOrderInfo = DetailForm.WorkOrderClass.WorkOrderInfo}
@@ -997,7 +997,7 @@ Public Class FrmParent_WorkOrderMain
 
     Private Sub ClickStandardSetDevice()
         If m_frmDetails IsNot Nothing Then
-            Dim AMB As New FrmStandardSetMain(New Callback(AddressOf ReloadRecords), 0) With {
+            Dim AMB As New FrmStandardSetMain(New Callback(AddressOf ReloadRecords), 0, Nothing) With {
                 .WorkOrderGUID = m_WorkOrderGUID,
                 .WorkOrderNumber = m_WorkOrderNumber,
                 .WorkOrderInfo = DetailForm.WorkOrderClass.WorkOrderInfo}

@@ -139,9 +139,9 @@ Public Class FrmPortDisplay
         Dim detailSummaryBand As ZenleMexBand
 
         detailSummaryBand = treeSummary.PrimaryBand.AddChildBand(New UniqueActionSet("PortGroup.LIST.DetailSummary", Nothing, Nothing, Nothing, Nothing, Nothing), False)
-        detailSummaryBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(l_PortDetailBySwitchAndUsage.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.PortDetailBySwitchAndUsage.Fields.GUID, False), "GUID"))
+        detailSummaryBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(l_PortDetailBySwitchAndUsage.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.PortDetailBySwitchAndUsage.Fields.SwitchGUID, False), "GUID"))
         detailSummaryBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(l_PortDetailBySwitchAndUsage.SchemaRef.FnPortPrefix))
-        detailSummaryBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(l_PortDetailBySwitchAndUsage.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.PortDetailBySwitchAndUsage.Fields.USAGE, False)))
+        detailSummaryBand.ParentRowSearchColumns.Add(New UniqueModelStateItem(l_PortDetailBySwitchAndUsage.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.PortDetailBySwitchAndUsage.Fields.Card_Type, False)))
 
         detailSummaryBand.BandCaption = "Detailed Summary"
 
@@ -221,7 +221,7 @@ Public Class FrmPortDisplay
         ' whatever group they came from.
         Dim firstSelectedRow As UltraGridRow = selectedRows(0)
         Dim selectedRowGuid As Guid
-        Dim l_portDetail As New PortDetail()
+        Dim l_portDetail As New Unique.CAIRS.Common.Schema.PortDetail()
         Dim l_newParentPortGroup As New Unique.CAIRS.Common.Schema.PortGroup
 
         Dim l_guidIgnoreTrue As Guid = CType(firstSelectedRow.Cells(l_portDetail.Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.PortGroupGUID, False)).Value, Guid)

@@ -76,7 +76,7 @@ Partial Public Class FrmProjectMain
     End Sub
 
     Private Shared Function GetSettings(ByVal displaytype As Long) As ToolHelper
-        Dim settings As New ToolHelper("General Order", displayType:=displaytype)
+        Dim settings As New ToolHelper("General Order", p_formDisplayOptions:=displaytype)
         settings.BeginNewGroup()
         settings.AddButtonTool(CustomKeys.ActionReopen, "Reopen General Order", My.Resources.Images.new_work_order_16, RibbonToolSize.Large)
         settings.FinishNewGroup(CustomKeys.ActionGroup, "Special Actions", False)
@@ -114,7 +114,7 @@ Partial Public Class FrmProjectMain
 
     Private Sub SelectAndBuildWorkOrderCustomReport()
         Try
-            Dim bldr As New UIHelper.CustomReport.Builder(CustomReportTemplateMain.SystemID.WorkOrder, GuidFieldValue)
+            Dim bldr As New UIHelper.CustomReport.Builder(CustomReportTemplateMain.SystemID.Orders_And_Troubles, GuidFieldValue)
             If bldr.UserSelectReport(Me) Then
                 bldr.GenerateReportAsync()
             End If
@@ -132,11 +132,11 @@ Partial Public Class FrmProjectMain
         With projectSchema
             ' Default Created by Value, Flow Status, Processing Status
             If m_frmDetails.IsNewRecord Then
-                m_frmDetails(.Fn(WorkProject.Fields.CreatedByGUID)) = ApplicationData.Privileges.UserGUID
+                m_frmDetails(.Fn(WorkProject.Fields.CreatedByUserGUID)) = ApplicationData.Privileges.UserGUID
                 m_frmDetails(.Fn(WorkProject.Fields.CurrentStatusGUID), True) = "Automatic By Setting"
             Else
                 ' Use old method of assigning value to clear Outlook bar and group highlighting for current order status
-                m_frmDetails(.Fn(WorkProject.Fields.CreatedByGUID)) = m_frmDetails(WorkProject.Fields.CreatedByGUID.ToString, True)
+                m_frmDetails(.Fn(WorkProject.Fields.CreatedByUserGUID)) = m_frmDetails(WorkProject.Fields.CreatedByUserGUID.ToString, True)
             End If
 
             ' This runs on each details load, so the previous helper is disposed before a new one

@@ -148,7 +148,7 @@ Public Class FrmProjectMenu
         Dim search As New Group(SearchOperator.And)
         ' The CloseDate enum member's name is used as the column name, qualified by the table
         ' name.
-        AddIsClosedSearch(search, WorkProject.TableName, CType(WorkProject.Fields.CloseDate, WorkProject.Fields).ToString)
+        AddIsClosedSearch(search, New WorkProject().TableName, CType(WorkProject.Fields.Project_Close_Date, WorkProject.Fields).ToString)
         ' This is the same state key that LoadTreeWithSearch uses.
         lstParam.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", search))
     End Sub
@@ -246,7 +246,7 @@ Public Class FrmProjectMenu
         Select Case treeController.PrimaryBand.BandManager.ActionSet.ListActionKey
             Case "WorkOrderProjectResourceApproval.LIST.Summary"
                 Dim vResourceApprovalStatus As New WorkProjectFullApprovalStatus
-                Dim fnStatus As String = vResourceApprovalStatus.Fn(WorkProjectFullApprovalStatus.Fields.ProjectApprovalStatus)
+                Dim fnStatus As String = vResourceApprovalStatus.Fn(WorkProjectFullApprovalStatus.Fields.Resource_Approval_Status)
                 Dim closeDate As String = vResourceApprovalStatus.Fn(WorkProjectFullApprovalStatus.Fields.Close_Date)
                 LoadTreeData_DoNeedsApprovalSearch(treeController, vResourceApprovalStatus.ViewName, fnStatus, closeDate)
             Case "PortalRequest.LIST.Notes"

@@ -46,7 +46,7 @@ Public Class FrmReassignAccountsRequestList
         ' This caption is the same string DoAction matches to refresh.
         refreshAction.CustomCaption = CustomKeys.RefreshStatus
         menuSettings.ActionItems.CustomActionGroups.Add( _
-        New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionGroup(refreshAction, CAIRSMenuListForm.MenuGroupKeys.Custom1))
+        New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionGroup(refreshAction, CAIRSMenuListForm.MenuListHelper.MenuActions.LeftToRight.Left))
         Return menuSettings
     End Function
 

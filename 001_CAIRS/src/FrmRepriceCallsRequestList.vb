@@ -69,7 +69,7 @@ Public Class FrmRepriceCallsRequestList
         Dim schema As New UCE_RepriceCalls_Request
         With Me.m_UltraGrid.DisplayLayout.Bands(0).Columns
             ' The "g" format shows the date with a short time.
-            .Item(schema.Fn(schema.Fields.ReprocessAfterDate)).Format = "g"
+            .Item(schema.Fn(schema.Fields.Date_Time)).Format = "g"
         End With
 
     End Sub

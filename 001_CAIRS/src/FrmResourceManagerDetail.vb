@@ -33,7 +33,7 @@ Partial Public Class FrmResourceManagerDetail
         MyBase.AfterListRowAdded(drNew)
 
         Dim mySchema As New SubscriberManagerAssocList()
-        drNew(mySchema.FnAdditional(SubscriberManagerAssocList.AdditionalFields.RM_ID)) = Me.GuidFieldValue
+        drNew(mySchema.FnAdditional(SubscriberManagerAssocList.AdditionalFields.ResourceManagerIdentityGUID)) = Me.GuidFieldValue
     End Sub
 
     Protected Overrides ReadOnly Property HeadingForAssignedList() As String

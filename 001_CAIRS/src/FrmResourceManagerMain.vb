@@ -45,7 +45,7 @@ Public Class FrmResourceManagerMain
 
         If m_mgrName <> "" Then
 
-            m_frmDetails.amcDetails.CurrentFieldValue(ResourceManagerMain.Fields.NAME.ToString(), True, False, False) = m_mgrName
+            m_frmDetails.amcDetails.CurrentFieldValue(ResourceManagerMain.Fields.Resource_Manager.ToString(), True, False, False) = m_mgrName
         End If
 
     End Sub

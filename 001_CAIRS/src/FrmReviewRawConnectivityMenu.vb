@@ -39,15 +39,15 @@ Partial Public Class FrmReviewRawConnectivityMenu
 
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Segment_Number))
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.CustomerID))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Assigned_Site))
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.LocationFrom))
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.LocationTo))
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Assignment))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Building_Name))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Assigned_Building))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Directory_Number))
 
 
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Terminal_Position))
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.AdditionalInfo))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportRawDetail.Fields.Import_Notes))
 
         Return o
 

@@ -37,17 +37,17 @@ Partial Public Class FrmReviewTranslatedConnectivityMenu
 
         Dim dbo As New Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Number))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Segment_Number))
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.CustomerID))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Assigned_Site))
 
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.LocationFrom))
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.LocationTo))
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.AssignmentNumber))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Building_Name))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Assigned_Building))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Directory_Number))
 
 
         o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Terminal_Position))
-        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Allotted))
+        o.ViewList.Add(dbo.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityImportDetailList.Fields.Path_Usage))
 
 
         Return o

@@ -28,6 +28,13 @@ Public Class FrmSubscriberMain
     Private m_vwSubMain As New Schema.View.SubscriberBillingAccountView
     Private m_fldAuthType As String
     Private m_authType As New SubscriberMain.AuthenticationType
+
+    ''' <summary>Raised after a save of the subscriber went through; carries the subscriber's GUID.</summary>
+    Public Event AfterSaveCompleted As EventHandler(Of AfterSaveCompletedEventArgs)
+
+    Protected Sub OnAfterSaveCompleted()
+        RaiseEvent AfterSaveCompleted(Me, New AfterSaveCompletedEventArgs(GuidFieldValue))
+    End Sub
     Private m_username As String
     Private m_dsDisplay As DataSet
     ''' <summary>
@@ -81,7 +88,7 @@ Public Class FrmSubscriberMain
     End Sub
     Private Sub PasswordButtonEnableOrDisable()
         GetPrePasswordStuff()
-        If m_authType = SubscriberMain.AuthenticationType.Forms Then
+        If m_authType = SubscriberMain.AuthenticationType.APIBase Then
             EnablePasswordActions(True)
         Else
             EnablePasswordActions(False)
@@ -244,8 +251,8 @@ Public Class FrmSubscriberMain
         Else
 
             workOrder = New FrmParent_WorkOrderMain.BuildWoFromOutside(dtSubscriber, woDataComponents.componentType.Subscriber)
-            workOrder.recGuid = FrmGenericEditMain.m_detailRecordGUID
-            workOrder.AdjustableFieldsDto.SubscriberGUID = FrmGenericEditMain.m_detailRecordGUID
+            workOrder.recGuid = m_detailRecordGUID
+            workOrder.AdjustableFieldsDto.SubscriberGUID = m_detailRecordGUID
         End If
 
         Dim frm As New FrmParent_WorkOrderMain(Nothing, isTrouble, workOrder)
@@ -256,7 +263,7 @@ Public Class FrmSubscriberMain
     Private ReadOnly Property AccountType() As SubscriberMain.Account_Type
         Get
             ' The account type is stored as a byte and converted to the Account_Type enum.
-            Return CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.Subscriber_Account_Type.ToString, True, False, False), Byte)
+            Return CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.Account_Type.ToString, True, False, False), Byte)
         End Get
     End Property
 
@@ -266,13 +273,13 @@ Public Class FrmSubscriberMain
         ' This always sets Forms authentication, so PasswordButtonEnableOrDisable enables
         ' ResetPassword whenever it runs, and the Windows branches below are reached only if
         ' m_authType is changed elsewhere.
-        m_authType = SubscriberMain.AuthenticationType.Forms
+        m_authType = SubscriberMain.AuthenticationType.APIBase
     End Sub
     Private Sub CreatePassword()
         Dim message As String = String.Empty
         Dim newDS As DataSet = Nothing
         Dim sysSets As New Schema.SystemSettings
-        Dim tblDropDown As String = "DropDown_" & m_vwSubMain.Fn(Schema.View.SubscriberBillingAccountView.Fields.FkFldBAID, False)
+        Dim tblDropDown As String = "DropDown_" & m_vwSubMain.Fn(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID, False)
         Dim comesFrom As New CustomKeys.PasswordComesFrom
         comesFrom = CustomKeys.PasswordComesFrom.None
         Dim objSubMain As New SubscriberMain
@@ -300,7 +307,7 @@ Public Class FrmSubscriberMain
             dialog.btnCancel.Visible = False
 
         Else
-            If m_authType = SubscriberMain.AuthenticationType.Forms Then
+            If m_authType = SubscriberMain.AuthenticationType.APIBase Then
 
                 If Not m_dsDisplay.Tables(tblDropDown) Is Nothing Then
 
@@ -346,7 +353,7 @@ Public Class FrmSubscriberMain
 
                 End Select
 
-                If comesFrom = CustomKeys.PasswordComesFrom.None AndAlso m_authType = SubscriberMain.AuthenticationType.Forms Then
+                If comesFrom = CustomKeys.PasswordComesFrom.None AndAlso m_authType = SubscriberMain.AuthenticationType.APIBase Then
                     m_newPassword = en.GetRandomPassword
                 ElseIf m_authType = SubscriberMain.AuthenticationType.Windows Then
                     m_newPassword = String.Empty
@@ -401,7 +408,7 @@ Public Class FrmSubscriberMain
         Dim message As String = String.Empty
         ' An empty password under Forms authentication sends control back through CreatePassword,
         ' which shows its own dialog before this method continues.
-        If m_newPassword = String.Empty AndAlso m_authType = SubscriberMain.AuthenticationType.Forms Then
+        If m_newPassword = String.Empty AndAlso m_authType = SubscriberMain.AuthenticationType.APIBase Then
             CreatePassword()
         End If
         Dim en As New Utilities.Encrypt
@@ -411,13 +418,13 @@ Public Class FrmSubscriberMain
         Dim userNameField As String = objSubMain.Fn(SubscriberMain.Fields.User_Name, False)
         Dim pwFld As String = objSubMain.Fn(SubscriberMain.Fields.Password, False)
         Dim idFIeld As String = objSubMain.Fn(SubscriberMain.Fields.GUID, False)
-        Dim initPWFld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthInitialPwdValue, False)
+        Dim initPWFld As String = objSubMain.Fn(SubscriberMain.Fields.Password_Reset, False)
         Dim userName As String = IsItDBNull.GetString(dsDisplay.Tables(0).Rows(0)(userNameField), False)
 
         If userName.Trim = String.Empty Then
             message = "Please enter a ""User Name"" before resetting the password."
         Else
-            If m_newPassword <> String.Empty AndAlso m_authType = SubscriberMain.AuthenticationType.Forms Then
+            If m_newPassword <> String.Empty AndAlso m_authType = SubscriberMain.AuthenticationType.APIBase Then
 
                 ' The new password is written twice. Here it goes into the displayed row, which
                 ' takes effect only when the form is saved. Below it goes into a freshly loaded
@@ -448,7 +455,7 @@ Public Class FrmSubscriberMain
                         message = (String.Format("The PASSWORD for user: ""{0}"" was successfully updated.", userName))
 
                     Catch ex As Exception
-                        EventLogWriter.WriteToEventLog(String.Format("Did not successfully update table: {0} for user: {1}", _
+                        CoreBase.EventLogWriter.WriteToEventLog(String.Format("Did not successfully update table: {0} for user: {1}", _
                                                               objSubMain.TableName, userName), EventLogEntryType.Information)
                         message = "Failed to update user password."
                     End Try
@@ -569,7 +576,7 @@ Public Class FrmSubscriberMain
             If CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.HasMultipleRecords.ToString), Boolean) Then
                 config = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
             Else
-                config = SetManagementDerived.ConfigurationType.SingleLineHuntGroup
+                config = SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
             End If
         Else
             If CType(dt.Rows(0)(Schema.View.SetManagementList.Fields.HasSpdialGroups.ToString), Boolean) Then
@@ -585,7 +592,7 @@ Public Class FrmSubscriberMain
 
         Select Case config
 
-            Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary, SetManagementDerived.ConfigurationType.SingleLineHuntGroup
+            Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary, SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
                 frm = New FrmSetManagementNew(Nothing, New Unique.CAIRS.Common.ActionSetBase(New Actions.MultilineHuntGroupManagment), switchGuid, swType, config, False)
 
             Case SetManagementDerived.ConfigurationType.SpeedDialGroup
@@ -619,8 +626,8 @@ Public Class FrmSubscriberMain
         End If
 
         ' A subscriber without an account gets the account list instead of the account form.
-        If Not Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.FkFldBAID.ToString, True, False, False) Is DBNull.Value Then
-            Dim accountGuid As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.FkFldBAID.ToString, True, False, False), Guid)
+        If Not Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString, True, False, False) Is DBNull.Value Then
+            Dim accountGuid As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString, True, False, False), Guid)
             ' this was called with an account Guid
             m_frmBillingAccount.ShowForm(accountGuid)
             System.Windows.Forms.Application.DoEvents()
@@ -631,7 +638,7 @@ Public Class FrmSubscriberMain
     End Sub
     Public Sub setAccountGUID(ByVal accountGUID As Guid)
         ' The new account link is saved immediately, without the details being closed.
-        Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.FkFldBAID.ToString, True, False, False) = accountGUID
+        Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString, True, False, False) = accountGUID
         SaveAll(False)
     End Sub
     Private Sub CreateAccount()
@@ -664,7 +671,7 @@ Public Class FrmSubscriberMain
 
         ' The removal call is made only when an account is linked. The form is not refreshed
         ' afterwards.
-        If Not Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.FkFldBAID.ToString, True, False, False) Is DBNull.Value Then
+        If Not Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString, True, False, False) Is DBNull.Value Then
             Dim subscriberGuid As Guid = CType(Me.AMC.CurrentFieldValue(Schema.View.SubscriberBillingAccountView.Fields.GUID.ToString, True, False, False), Guid)
             Dim sql As New ModelState("Subscribers.UPDATE.RemoveAccountFromSubscriber")
             sql.HashTable.Item("SubscriberGUID") = subscriberGuid
@@ -738,7 +745,7 @@ Public Class FrmSubscriberMain
         Dim objSubMain As New SubscriberMain
         Dim userNameField As String = objSubMain.Fn(SubscriberMain.Fields.User_Name, False)
         Dim pwFld As String = objSubMain.Fn(SubscriberMain.Fields.Password, False)
-        Dim pwIsSystemDefaultFld As String = objSubMain.Fn(SubscriberMain.Fields.SubscriberAuthInitialPwdValue, False)
+        Dim pwIsSystemDefaultFld As String = objSubMain.Fn(SubscriberMain.Fields.Password_Reset, False)
         Dim en As New Utilities.Encrypt
 
         Dim sUsername As String = m_dsDisplay.Tables(0).Rows(0)(userNameField).ToString
@@ -844,7 +851,7 @@ Public Class FrmSubscriberMain
             comments = comments.Substring(0, maxLen - 1).TrimEnd
         End If
         m_frmDetails(Schema.SubscriberMain.Fields.Comments.ToString, True, False) = comments
-        m_frmDetails(Schema.SubscriberMain.Fields.SubscriberUser_inact.ToString, True, False) = False
+        m_frmDetails(Schema.SubscriberMain.Fields.Disabled.ToString, True, False) = False
         m_frmDetails(Schema.SubscriberMain.Fields.Sub_delete.ToString, True, False) = False
 
         Return True
@@ -902,4 +909,15 @@ Public Class FrmSubscriberMain
         End Enum
     End Class
 
+End Class
+
+''' <summary>The record saved by a form's save (FrmSubscriberMain.AfterSaveCompleted).</summary>
+Public Class AfterSaveCompletedEventArgs
+    Inherits EventArgs
+
+    Public Sub New(ByVal recordGuid As Guid)
+        Me.RecordGuid = recordGuid
+    End Sub
+
+    Public ReadOnly Property RecordGuid As Guid
 End Class

@@ -35,7 +35,7 @@ Public Class FrmSubscriberManagerDetail
         MyBase.AfterListRowAdded(drNew)
 
         Dim mySchema As New SubscriberManagerAssocList()
-        drNew(mySchema.FnAdditional(SubscriberManagerAssocList.AdditionalFields.TCO_ID)) = Me.GuidFieldValue
+        drNew(mySchema.FnAdditional(SubscriberManagerAssocList.AdditionalFields.TCOIdentityGUID)) = Me.GuidFieldValue
     End Sub
 
     Protected Overrides ReadOnly Property HeadingForAssignedList() As String

@@ -95,7 +95,7 @@ Public Class FrmSubscriberManagerMenu : Inherits CAIRSMenuTreeForm
 
         Dim actionGroup As New ActionSecurityGroup(New Unique.CAIRS.Common.Actions.TCOMain)
 
-        actionGroup.AddActionItemKey(New Subscribers, "Select Subscriber", Unique.DTO.Table.ActionSecurity.ActionTypes.View, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Add)
+        actionGroup.AddActionItemKey(New Subscribers, "Select Subscriber", Unique.DTO.Table.ActionSecurity.ActionTypes.SelectKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
 
         actionGroup.AddActionClass(New TCOAccountAssociation, "Direct Account Association")
 

@@ -221,8 +221,8 @@ Public Class FrmSubscriberMenu
 
     Private Sub AddDisabledSearch(ByVal customSearch As List(Of UniqueModelStateItem), ByVal isDisabled As Boolean)
 
-        Dim grp As New Group(SearchOperator.AndAll)
-        Dim colName As String = Schema.SubscriberMain.Fields.IsInactive.ToString
+        Dim grp As New Group(SearchOperator.AND)
+        Dim colName As String = Schema.SubscriberMain.Fields.Disabled.ToString
 
         If isDisabled Then
 

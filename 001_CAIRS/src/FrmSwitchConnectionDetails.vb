@@ -99,7 +99,7 @@ Public Class FrmSwitchConnectionDetails
 
     Private Function GetSwitchType() As Unique.DTO.Table.Switch.SwitchType
         ' A missing or non-byte Type value falls back to 0, cast to SwitchType.
-        Return DirectCast(ConvHelper.TryByte(Me.amcSubFormDerived.CurrentCellValue(Unique.CAIRS.Common.Schema.Switch.Fields.Type.ToString), CByte(0)), Unique.DTO.Table.Switch.SwitchType)
+        Return DirectCast(ConvHelper.TryByte(Me.amcSubFormDerived.CurrentCellValue(Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Type.ToString), CByte(0)), Unique.DTO.Table.Switch.SwitchType)
     End Function
 
     Private Sub AfterLoadSwitchSpecificConfig(ByVal sender As Object, ByVal e As Unique.Utilities.ModelState)
@@ -117,7 +117,7 @@ Public Class FrmSwitchConnectionDetails
         If amcSwitchSpecific.IsNewRecord Then
             Dim switchType As Unique.DTO.Table.Switch.SwitchType = GetSwitchType()
 
-            If switchType = Unique.DTO.Table.Switch.SwitchType.Cisco Then
+            If switchType = Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager Then
                 amcSwitchSpecific.CurrentCellValue(Unique.CAIRS.Common.Schema.SwitchSettingsCisco.Fields.SwitchGuid.ToString) = Me.GuidFieldValue
                 amcSwitchSpecific.CurrentCellValue(Unique.CAIRS.Common.Schema.SwitchSettingsCisco.Fields.CanAutoResetDisabledPorts.ToString) = True
                 amcSwitchSpecific.CurrentCellValue(Unique.CAIRS.Common.Schema.SwitchSettingsCisco.Fields.UseEnablePasswordForV2.ToString) = False
@@ -332,34 +332,34 @@ Public Class FrmSwitchConnectionDetails
             Return False
         Else
             Dim row As DataRow = ds.Tables(Unique.CAIRS.Common.Schema.SwitchConnection.TblName).Rows(0)
-            Dim conType = CType(CByte(row.Item(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Type.ToString)), Unique.DTO.Table.SwitchConnection.ConnectionType)
+            Dim conType = CType(CByte(row.Item(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Connection_Type.ToString)), Unique.DTO.Table.SwitchConnection.ConnectionType)
             ' LoginOnly and any unlisted type reach the end of the function without a Return, so
             ' it yields False and the session is not opened.
             Select Case conType
-                Case Unique.DTO.Table.SwitchConnection.ConnectionType.Serial
-                    If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.LocalPort.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Baud.ToString) IsNot DBNull.Value AndAlso _
+                Case Unique.DTO.Table.SwitchConnection.ConnectionType.CommPort
+                    If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Comm_Port.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Baud_Rate.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Data_Bits.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Stop_Bits.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.RTS.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.XonXoff.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Use_RTS.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Use_XOn_XOff.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Parity.ToString) IsNot DBNull.Value Then
                         Return True
                     Else
                         DisplayMessage.Show("This serial port connection type is not set up correctly. Please open this connection and fill out the port number, baud rate, parity, data bits, stop bits, RTS, and XonXoff fields.")
                         Return False
                     End If
-                Case Unique.DTO.Table.SwitchConnection.ConnectionType.TCPIP
-                    If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Port.ToString) IsNot DBNull.Value Then
+                Case Unique.DTO.Table.SwitchConnection.ConnectionType.IP
+                    If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP_Address.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP_Port.ToString) IsNot DBNull.Value Then
                         Return True
                     Else
                         DisplayMessage.Show("This IP connection type is not set up correctly. Please open this connection and fill out the IP and Port fields.")
                         Return False
                     End If
                 Case Unique.DTO.Table.SwitchConnection.ConnectionType.IP_SSH
-                    If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP.ToString) IsNot DBNull.Value AndAlso _
-                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Port.ToString) IsNot DBNull.Value AndAlso _
+                    If row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP_Address.ToString) IsNot DBNull.Value AndAlso _
+                    row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.IP_Port.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.User_Name.ToString) IsNot DBNull.Value AndAlso _
                     row(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Access_Code.ToString) IsNot DBNull.Value Then
                         Return True
@@ -386,7 +386,7 @@ Public Class FrmSwitchConnectionDetails
         column.Style = ColumnStyle.Button
         column.Width = 100
         column.LockedWidth = True
-        column.ButtonDisplayStyle = ButtonDisplayStyle.Always
+        column.ButtonDisplayStyle = Infragistics.Win.UltraWinGrid.ButtonDisplayStyle.Always
         column.CellDisplayStyle = CellDisplayStyle.FullEditorDisplay
     End Sub
 
@@ -437,7 +437,7 @@ Public Class FrmSwitchConnectionDetails
 #Region "Alert LoadConfig after SwitchType is changed"
 
     Private Sub amcSubFormDerived_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcSubFormDerived.GridAfterCellUpdate
-        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.Switch.Fields.Type.ToString Then
+        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.Switch.Fields.Switch_Type.ToString Then
             ' Changing the switch type reloads the type-specific panel. Edits to other fields do
             ' not.
             LoadSwitchSpecificConfiguration()

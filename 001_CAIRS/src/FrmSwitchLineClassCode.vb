@@ -53,7 +53,7 @@ Public Class FrmSwitchLineClassCode
         If returnVal = False Then Return dontUpdateCaption
         ' The captions use the names this switch type gives to class and restriction codes. They
         ' are set again only when the base save succeeds.
-        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.Class_Code.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfServiceName(m_switchType)
-        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.Class_Restriction_Code.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfRestrictionName(m_switchType)
+        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.ClassOfServiceGUID.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfServiceName(m_switchType)
+        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchLineClassCode.Fields.ClassOfRestrictionGUID.ToString).Header.Caption = Frm_SwitchMain.CustomKeys.ClassOfRestrictionName(m_switchType)
     End Function
 End Class

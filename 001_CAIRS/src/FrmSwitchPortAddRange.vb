@@ -220,7 +220,7 @@ Public Class FrmSwitchPortAddRange
                 m_helpRange.Values.PortMask = m_helpPortGroup.Values.PortRangeMask
             End If
 
-            m_helpRange.Values.StartOption = Common.Schema.PortDetail.StartOption.Manual
+            m_helpRange.Values.StartOption = Common.Schema.PortDetail.StartOption.UserDefined
             m_helpRange.Values.Bad = False
 
             m_helpRange.AddCurrentRow()
@@ -248,12 +248,12 @@ Public Class FrmSwitchPortAddRange
             grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Card_Type, False), "=", CByte(m_helpRange.Values.CardType), DbType.Byte))
             grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Start_Option, False), "=", CByte(m_helpRange.Values.StartOption), DbType.Byte))
             grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Bad, False), "=", m_helpRange.Values.Bad, DbType.Boolean))
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Card_Name, False), "=", m_helpRange.Values.CardName))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Card_Name, False), "=", m_helpRange.Values.CardName, DbType.String))
             ' PortName bounds are compared with >= and <= on the text, so any port in the group
             ' whose name falls between the two ends matches, not only names the mask would
             ' generate.
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), ">=", m_helpRange.Values.BeginningPortName))
-            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), "<=", m_helpRange.Values.EndingPortName))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), ">=", m_helpRange.Values.BeginningPortName, DbType.String))
+            grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Port_Name, False), "<=", m_helpRange.Values.EndingPortName, DbType.String))
             grpSearch.AddItemToSearch(New Search.Item(infoPortDetail.Fn(Common.Schema.PortDetail.Fields.Multi_Mode_Service_Type, False), "=", CByte(m_helpRange.Values.MultiModeServiceType), DbType.Byte))
 
             Return grpSearch

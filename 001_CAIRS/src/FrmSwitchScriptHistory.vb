@@ -60,7 +60,7 @@ Public Class FrmSwitchScriptHistory
         If Not MyBase.LoadList_AfterDataLoaded Then Return False
 
         ' "g" shows the short date plus short time.
-        m_ultraGridList.Rows.Band.Columns(Schema.View.SwitchScriptHistory.Fields.MODIFY_DATE.ToString).Format = "g"
+        m_ultraGridList.Rows.Band.Columns(Schema.View.SwitchScriptHistory.Fields.Request_Date.ToString).Format = "g"
 
         Return True
 

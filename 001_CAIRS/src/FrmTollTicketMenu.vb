@@ -75,12 +75,12 @@ Public Class FrmTollTicketMenu
 		' renaming them changes which branch a view takes.
 		settings.ViewList.Add(mc_AllTickets)
 
-		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.GetFn(CairsCommonSchema.TollTicketMain.Fields.TTCallerProvidedInformation))
-		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.GetFn(CairsCommonSchema.TollTicketMain.Fields.Subject))
+		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(CairsCommonSchema.TollTicketMain.Fields.Toll_Ticket_Comments))
+		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(CairsCommonSchema.TollTicketMain.Fields.Ticket_Type))
 		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.FnSummaryOpenDate)
 		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.FnSummaryCloseDate)
-		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.GetFn(CairsCommonSchema.TollTicketMain.Fields.AllAssignedCSRs))
-		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.GetFn(CairsCommonSchema.TollTicketMain.Fields.dtDateClosed))
+		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(CairsCommonSchema.TollTicketMain.Fields.Opening_Operator_Number))
+		settings.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(CairsCommonSchema.TollTicketMain.Fields.Closing_Date_Time))
 		settings.ViewList.Add(mc_CustomView)
 
 		Return settings
@@ -351,7 +351,7 @@ Public Class FrmTollTicketMenu
 
 	Private Sub AddActiveSearch(customSearch As List(Of Unique.Utilities.UniqueModelStateItem))
 		Dim grpSearch As New Group(Search.SearchOperator.And)
-		Dim fieldName = CairsCommonSchema.TollTicketMain.Fields.status.ToString()
+		Dim fieldName = CairsCommonSchema.TollTicketMain.Fields.Ticket_Status.ToString()
 		Dim valueToCompare = CInt(Unique.DTO.Table.TollTicketMain.Status.Active)
 		' Status is compared as Int16 against the numeric value of Active.
 		Dim itmStatusActive As New Item(fieldName, "=", valueToCompare, System.Data.DbType.Int16)

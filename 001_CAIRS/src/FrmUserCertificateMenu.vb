@@ -124,17 +124,17 @@ Partial Public Class FrmUserCertificateMenu
         ' layout chosen by DoViewGrouping.
         Select Case Me.m_lastViewLoaded
             Case MenuView.NewUsers
-                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId), "=", CAIRS.Dao.SecurityAccessLevelEnum.OpenRegistration))
+                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.User_Status), "=", Unique.DTO.Table.UserCertificate.UserStatus.New_User, DbType.Byte))
             Case MenuView.DisabledUsers
-                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId), "=", CAIRS.Dao.SecurityAccessLevelEnum.Disabled))
+                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.User_Status), "=", Unique.DTO.Table.UserCertificate.UserStatus.Revoked, DbType.Byte))
             Case MenuView.UsersWithSites
-                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId), "=", CAIRS.Dao.SecurityAccessLevelEnum.Authorized))
+                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.User_Status), "=", Unique.DTO.Table.UserCertificate.UserStatus.Authorized, DbType.Byte))
             Case MenuView.UsersWithProfiles
-                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId), "=", CAIRS.Dao.SecurityAccessLevelEnum.Authorized))
+                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.User_Status), "=", Unique.DTO.Table.UserCertificate.UserStatus.Authorized, DbType.Byte))
             Case MenuView.UsersWithSitesAndProfiles
-                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId), "=", CAIRS.Dao.SecurityAccessLevelEnum.Authorized))
+                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.User_Status), "=", Unique.DTO.Table.UserCertificate.UserStatus.Authorized, DbType.Byte))
             Case Else
-                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId), "=", CAIRS.Dao.SecurityAccessLevelEnum.Authorized))
+                group.Items.Add(New Unique.Utilities.Search.Item(certificateSchema.Fn(Unique.CAIRS.Common.Schema.UserCertificate.Fields.User_Status), "=", Unique.DTO.Table.UserCertificate.UserStatus.Authorized, DbType.Byte))
         End Select
         ' This uses the same search-group key as AddAuthorizedSearch.
         customSearch.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", group))
@@ -163,7 +163,7 @@ Partial Public Class FrmUserCertificateMenu
     ''' <param name="customSearch">The custom search.</param>
     Private Sub AddAuthorizedSearch(ByVal customSearch As List(Of UniqueModelStateItem))
         Dim group As New Unique.Utilities.Search.Group()
-        group.AddItemToSearch(UniqueModelStateItem.NewSearchItem(Unique.CAIRS.Common.Schema.UserCertificate.Fields.SecurityAccessLevelEnumId, Unique.Utilities.Search.[Operator].CompareOperator.EqualTo, CType(CAIRS.DAO.SecurityAccessLevelEnum.Authorized, Int16)))
+        group.AddItemToSearch(New Unique.CAIRS.Common.Schema.UserCertificate().ExcludeDisabledSearch())
         customSearch.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", group))
     End Sub
 

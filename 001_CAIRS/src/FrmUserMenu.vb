@@ -67,7 +67,7 @@ Public Class FrmUserMenu
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Dim actions As New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New Unique.CAIRS.Common.Actions.Users)
 
-        actions.AddActionItemKey(New Unique.CAIRS.Common.Actions.Profiles, "User Profile Association", Unique.DTO.Table.ActionSecurity.ActionTypes.Association, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.All)
+        actions.AddActionItemKey(New Unique.CAIRS.Common.Actions.Profiles, "User Profile Association", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         actions.AddActionClass(New Unique.CAIRS.Common.Actions.ADUser, "Active Directory")
 
         Return actions
@@ -123,7 +123,7 @@ Public Class FrmUserMenu
                 ' This view filters only on Auto = True, so it lists automatically created users
                 ' whether disabled or not.
                 Case MenuView.NewUsers
-                    searchGroup.Items.Add(New Search.Item(.Fn(Unique.CAIRS.Common.Schema.User.Fields.Auto, False), "=", True, DbType.Boolean, "", SimpleSqlFunctionType.None))
+                    searchGroup.Items.Add(New Search.Item(.Fn(Unique.CAIRS.Common.Schema.User.Fields.New_Unauthorized_User, False), "=", True, DbType.Boolean, "", SimpleSqlFunctionType.None))
                 ' Every branch except New Users and Disabled Users filters to Disabled = False,
                 ' including unrecognised view names.
                 Case MenuView.DisabledUsers

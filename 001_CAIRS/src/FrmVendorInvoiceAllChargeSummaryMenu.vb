@@ -204,9 +204,9 @@ Public Class FrmVendorInvoiceAllChargeSummaryMenu
         Dim sql As String = String.Empty
         Dim viewVendorInvoiceAllChargeSummary As New Unique.CAIRS.Common.Schema.View.VendorInvoiceAllChargeSummary
         If addAccountAndVendor AndAlso groupByOnly Then
-            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.DataOwnerGUID, False)
+            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Account_Number, False)
             sql &= ","
-            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.VendorAccountGUID, False)
+            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Vendor_Name, False)
         End If
 
         If addBillingPeriod AndAlso groupByOnly Then
@@ -215,28 +215,28 @@ Public Class FrmVendorInvoiceAllChargeSummaryMenu
             If addAccountAndVendor Then
                 sql &= ","
             End If
-            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.BillingPeriodGUID, False)
+            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Bill_From_Date, False)
             sql &= ","
-            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.BilledPeriod, False)
+            sql &= viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Bill_To_Date, False)
         End If
 
 
         If Not groupByOnly Then
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.TotalPrincipal, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.US_Total_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.TaxAmount, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Foreign_Total_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.TelecomProvidedService, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.US_Recurring_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.NetworkConnectionInfo, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Foreign_Recurring_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Credits, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.US_One_Time_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.ExistingCallAmount, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Foreign_One_Time_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.CurrentCallAmount, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.US_Call_Record_Cost, False))
             sql &= ","
-            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.OtherCallAmount, False))
+            sql &= Me.CreateSqlSum(viewVendorInvoiceAllChargeSummary.Fn(VendorInvoiceAllChargeSummaryFields.Foreign_Call_Record_Cost, False))
         End If
 
         Return sql

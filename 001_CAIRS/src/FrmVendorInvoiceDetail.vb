@@ -702,7 +702,7 @@ Public Class FrmVendorInvoiceDetail
             ' Both foreign totals use "C" with the rate's culture, so they show that culture's
             ' currency symbol and separators.
             UpdateForeignCurrencyFormat_UpdateGridColumn(cultureInfo, amcInvoice.UGrid.Rows.Band.Columns("Foreign_Currency_Total_Invoice_Amount"))
-            UpdateForeignCurrencyFormat_UpdateGridColumn(cultureInfo, amcImportedCallTotals.UGrid.Rows.Band.Columns(Schema.View.VendorInvoiceImportedCallTotals.Fields.Foreign_Currency_Total_Invoice_Amount.ToString()))
+            UpdateForeignCurrencyFormat_UpdateGridColumn(cultureInfo, amcImportedCallTotals.UGrid.Rows.Band.Columns(Schema.View.VendorInvoiceImportedCallTotals.Fields.Total_Foreign_Currency_Cost.ToString()))
 
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, New Exception("Cannot set currency format", ex), Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")

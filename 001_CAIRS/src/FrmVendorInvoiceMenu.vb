@@ -81,7 +81,7 @@ Public Class FrmVendorInvoiceMenu
         Select Case viewGroupName
             Case mc_ViewSummaryByVendorAndCustomer
                 ' The grouping runs vendor first, then customer, as a comma-separated column list.
-                Return String.Concat(VendorInvoiceList.Fields.ServiceVendorName.ToString, ",", VendorInvoiceList.Fields.CustomerName.ToString)
+                Return String.Concat(VendorInvoiceList.Fields.Vendor_Name.ToString, ",", VendorInvoiceList.Fields.Customer_Number.ToString)
         End Select
         Return MyBase.ViewGroupRelatedColumn(viewGroupName)
     End Function
@@ -103,8 +103,8 @@ Public Class FrmVendorInvoiceMenu
         ' Each total is summed under its own column name, so the summary rows keep the same
         ' columns as the plain list. With those two fields it reads "SUM(ItemTotal) AS
         ' ItemTotal,SUM(ItemTotalAirline) AS ItemTotalAirline".
-        Dim summaryAddToDef As String = "SUM(" & VendorInvoiceList.Fields.ItemTotal.ToString & ") AS " & VendorInvoiceList.Fields.ItemTotal.ToString & "," _
-                                        & "SUM(" & VendorInvoiceList.Fields.ItemTotalAirline.ToString & ") AS " & VendorInvoiceList.Fields.ItemTotalAirline.ToString
+        Dim summaryAddToDef As String = "SUM(" & VendorInvoiceList.Fields.Total_Invoice_Amount.ToString & ") AS " & VendorInvoiceList.Fields.Total_Invoice_Amount.ToString & "," _
+                                        & "SUM(" & VendorInvoiceList.Fields.Foreign_Currency_Total_Invoice_Amount.ToString & ") AS " & VendorInvoiceList.Fields.Foreign_Currency_Total_Invoice_Amount.ToString
 
         customSearch.Add(New UniqueModelStateItem("Summary_SelectAddToAggregate", summaryAddToDef, DbType.String, False))
     End Sub
@@ -121,7 +121,7 @@ Public Class FrmVendorInvoiceMenu
             Dim frmEdit As FrmGenericEditMain = Nothing
 
             'if we have an invoice date then we must be a bill
-            Dim invoiceDateCellKey As String = VendorInvoiceList.Fields.Date.ToString
+            Dim invoiceDateCellKey As String = VendorInvoiceList.Fields.Billing_Run_Creation_Date.ToString
             ' A row counts as billed only when it has an invoice date column and its value
             ' converts to a date. Otherwise, including when the column is missing or empty, the
             ' unbilled editor from CreateNewEditForm opens. The billed editor gets no delete

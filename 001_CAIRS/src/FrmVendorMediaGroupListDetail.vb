@@ -60,7 +60,7 @@ Public Class FrmVendorMediaGroupListDetail
     ''' </summary>
     Private ReadOnly Property IsDisable As Object
         Get
-            Return MyBase.amcDetails.CurrentFieldValue(Schema.View.VendorMediaImportProjectGroupList.Fields.IsDisabled.ToString, True, False, False)
+            Return MyBase.amcDetails.CurrentFieldValue(Schema.View.VendorMediaImportProjectGroupList.Fields.Disabled.ToString, True, False, False)
         End Get
     End Property
 
@@ -418,7 +418,7 @@ Public Class FrmVendorMediaGroupListDetail
         newRowManager.UpdateFieldIfFound(fileColumn, sourceFilename)
         ' New file rows start as Not_Imported, which is the status ImportFiles_DoImport selects
         ' for upload.
-        newRowManager.UpdateFieldIfFound(Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.Status, False), CByte(Schema.VendorMediaImportProjectFile.Status.Not_Imported))
+        newRowManager.UpdateFieldIfFound(Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.Status, False), CByte(Unique.DTO.Table.VendorMediaImportProjectFile.Status.Not_Started))
         ' The file's group key is set to this form's record GUID.
         Dim groupGuid As Object = GuidFieldValue
         newRowManager.UpdateFieldIfFound(Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaProjectGroupGUID, False), groupGuid)
@@ -546,7 +546,7 @@ Public Class FrmVendorMediaGroupListDetail
         Dim lstFileInfo As List(Of VendorMediaHelper.ImportFileInfo)
         'Keep only the files that have not been imported yet.
         For Each row As DataRow In Me.m_treeFiles.PrimaryBand.PrimaryDataTable.Rows
-            If CInt(row.Item(schFilesStatus)) = Schema.VendorMediaImportProjectFile.Status.Not_Imported Then dRawTable.ImportRow(row) Else Continue For
+            If CInt(row.Item(schFilesStatus)) = Unique.DTO.Table.VendorMediaImportProjectFile.Status.Not_Started Then dRawTable.ImportRow(row) Else Continue For
         Next
         lstFileInfo = Helper.GetFileList(dRawTable, Me.SchFiles, True)
         progress.TotalFiles = lstFileInfo.Count
@@ -571,14 +571,14 @@ Public Class FrmVendorMediaGroupListDetail
                 ' Not_Imported there is uploaded, so a file whose status changed since the grid
                 ' was loaded is skipped.
                 dsFiles = Me.GetFileStatus(File)
-                If CType(dsFiles.Tables(0).Rows(0).Item(schFilesStatus), Schema.VendorMediaImportProjectFile.Status) = Schema.VendorMediaImportProjectFile.Status.Not_Imported Then
+                If CType(dsFiles.Tables(0).Rows(0).Item(schFilesStatus), Unique.DTO.Table.VendorMediaImportProjectFile.Status) = Unique.DTO.Table.VendorMediaImportProjectFile.Status.Not_Started Then
                     ' The file is marked in progress before its lines are sent, and marked
                     ' completed with the line count only after the last batch.
-                    Call Me.SetFileStatus(File, Schema.VendorMediaImportProjectFile.Status.Import_In_Progress, dsFiles)
+                    Call Me.SetFileStatus(File, Unique.DTO.Table.VendorMediaImportProjectFile.Status.Importing, dsFiles)
                     progress.FileName = File.FileName
                     progress.CurrentFile += 1
                     rowcount = Me.ImportFiles_DoImport_UploadRawDataRows(File, progress)
-                    Me.SetFileStatus(File, Schema.VendorMediaImportProjectFile.Status.Import_Completed, dsFiles, rowcount)
+                    Me.SetFileStatus(File, Unique.DTO.Table.VendorMediaImportProjectFile.Status.Completed, dsFiles, rowcount)
                     ' Cancellation is checked only between files, so a file that has started
                     ' uploading always finishes first.
                     If Me.bgProcess.CancellationPending Then
@@ -607,7 +607,7 @@ Public Class FrmVendorMediaGroupListDetail
         WinController.TransferControl(state)
         Return CType(state.HashTable.Item("DataSet"), System.Data.DataSet)
     End Function
-    Private Sub SetFileStatus(File As VendorMediaHelper.ImportFileInfo, FileStatus As Schema.VendorMediaImportProjectFile.Status, dSet As DataSet, Optional rowCount As Integer = 0)
+    Private Sub SetFileStatus(File As VendorMediaHelper.ImportFileInfo, FileStatus As Unique.DTO.Table.VendorMediaImportProjectFile.Status, dSet As DataSet, Optional rowCount As Integer = 0)
         Dim state As New Unique.Utilities.ModelState("VendorMediaImportProjectFile.UPDATE")
         Dim schFile As New Schema.VendorMediaImportProjectFile
         Dim statusColumnName As String = schFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Status, False)
@@ -801,10 +801,10 @@ Public Class FrmVendorMediaGroupListDetail
             m_frmTemplate = New FrmVendorMediaTemplateMain(Nothing, 0, Nothing)
             ' The new template is tied to this record's project GUID, and the list is filtered
             ' only when that GUID is not empty.
-            Dim newGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(Me.Item(Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaProjectGUID, False), True, False))
+            Dim newGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(Me(Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorGUID, False), True, False))
             Dim filterField As String = String.Empty
             If newGuid <> Guid.Empty Then
-                filterField = Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaProjectGUID, False)
+                filterField = Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorGUID, False)
             End If
             ' The template form is disposed and cleared when the add form is not shown, so a new
             ' one can be opened later.
@@ -834,7 +834,7 @@ Public Class FrmVendorMediaGroupListDetail
         ' refreshed to include new templates.
         If sender Is m_frmTemplate Then Me.m_frmTemplate = Nothing
         Dim columnNameGroupTemplate As String = Me.SchGroup.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaTemplateGUID, False)
-        Me.m_treeFiles.PrimaryBand.DropdownNeedsRefresh(columnNameGroupTemplate, Nothing)
+        Me.m_treeFiles.PrimaryBand.DropdownNeedsRefresh(columnNameGroupTemplate)
     End Sub
 
 #Region "* COMMON *"
@@ -1009,20 +1009,20 @@ Public Class FrmVendorMediaGroupListDetail
 #Region "Drop down management for Vendor media details"
     Private Sub amcSubFormDerived_GridAfterCellUpdate(e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcSubFormDerived.GridAfterCellUpdate
         'PURPOSE: Updates the template drop down to only list the templates that coorispond to the given vendor.
-        If e.Cell.Column.Key = Schema.View.VendorMediaImportProjectGroupList.Fields.Vendor.ToString Then
+        If e.Cell.Column.Key = Schema.View.VendorMediaImportProjectGroupList.Fields.VendorGUID.ToString Then
             ' The Vendor cell value is turned into text and then into a GUID before the templates
             ' are listed.
             Dim id As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(CObj(e.Cell.Value).ToString())
             Me.UpdateDropDowns(id, e)
-        ElseIf e.Cell.Column.Key = Schema.View.VendorMediaImportProjectGroupList.Fields.Template.ToString Then
-            Dim vl As Infragistics.Win.IValueList = e.Cell.Row.Cells(Schema.View.VendorMediaImportProjectGroupList.Fields.Template.ToString).ValueList
+        ElseIf e.Cell.Column.Key = Schema.View.VendorMediaImportProjectGroupList.Fields.TemplateGUID.ToString Then
+            Dim vl As Infragistics.Win.IValueList = e.Cell.Row.Cells(Schema.View.VendorMediaImportProjectGroupList.Fields.TemplateGUID.ToString).ValueList
             ' The group name is taken from the display text of the selected template.
-            e.Cell.Row.Cells.Item(Schema.View.VendorMediaImportProjectGroupList.Fields.Name.ToString).Value = vl.GetText(vl.SelectedItemIndex)
+            e.Cell.Row.Cells.Item(Schema.View.VendorMediaImportProjectGroupList.Fields.Import_Name.ToString).Value = vl.GetText(vl.SelectedItemIndex)
         End If
     End Sub
 
     Private Sub UpdateDropDowns(VendorGUID As System.Guid, e As Infragistics.Win.UltraWinGrid.CellEventArgs)
-        Dim propColString As String = Schema.View.VendorMediaImportProjectGroupList.Fields.Template.ToString
+        Dim propColString As String = Schema.View.VendorMediaImportProjectGroupList.Fields.TemplateGUID.ToString
         Dim state As New Unique.Utilities.ModelState("VendorMediaImportTemplate.LIST.ListTemplateByVendor")
         state.HashTable("GUID") = VendorGUID
         ' The Template column's key is sent as the "Name" value.

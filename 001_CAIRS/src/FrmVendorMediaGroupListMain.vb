@@ -130,8 +130,8 @@ Public Class FrmVendorMediaGroupListMain
         If m_frmDetails.HasChanges Then
             ' A new project row has a DBNull GroupGUID. It gets a fresh GUID before the details
             ' are saved.
-            If m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.VendorMediaImportProjectGroupList.Fields.GroupGUID.ToString, True, False, False) Is DBNull.Value Then
-                m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.VendorMediaImportProjectGroupList.Fields.GroupGUID.ToString, True, False, False) = Guid.NewGuid
+            If m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.VendorMediaImportProjectGroupList.Fields.GUID.ToString, True, False, False) Is DBNull.Value Then
+                m_frmDetails.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.VendorMediaImportProjectGroupList.Fields.GUID.ToString, True, False, False) = Guid.NewGuid
             End If
             ' On failure the save-changes prompt is re-armed and False is returned, so callers
             ' such as Import Now stop.

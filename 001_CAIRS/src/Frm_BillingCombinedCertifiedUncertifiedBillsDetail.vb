@@ -102,7 +102,7 @@ Public Class Frm_BillingCombinedCertifiedUncertifiedBillsDetail
         Dim certifiedBills As New BillingCertifiedBillsList
         Dim uncertifiedBills As New BillingUncertifiedBillsList
 
-        LoadTree(m_treeCertifiedBills, Me.grdCertifiedBills, Me.srchCertifiedBills, "BillingCertifiedBills.LIST", GetSearchGroup(certifiedBills.Fn(BillingCertifiedBillsList.Fields.BillingCyclePeriod), certifiedBills.Fn(BillingCertifiedBillsList.Fields.BillingCyclePlanGUID)))
+        LoadTree(m_treeCertifiedBills, Me.grdCertifiedBills, Me.srchCertifiedBills, "BillingCertifiedBills.LIST", GetSearchGroup(certifiedBills.Fn(BillingCertifiedBillsList.Fields.Fiscal_Year), certifiedBills.Fn(BillingCertifiedBillsList.Fields.BillingCyclePlanGUID)))
         LoadTree(m_treeUncertifiedBills, Me.grdUncertifiedBills, Me.srchUncertifiedBills, "BillingCertifiedBills.LIST.Uncertified", GetSearchGroup(uncertifiedBills.Fn(BillingUncertifiedBillsList.Fields.BillingCyclePeriod), uncertifiedBills.Fn(BillingUncertifiedBillsList.Fields.BillingCyclePlanGUID)))
 
     End Sub

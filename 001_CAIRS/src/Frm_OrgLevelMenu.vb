@@ -55,7 +55,7 @@ Public Class Frm_OrgLevelMenu
         Dim foundHigh As Integer = 0
         Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow
 
-        For Each row In Me.dataGrid.Rows
+        For Each row In Me.grdPickList.uGrid.Rows
             ' The first cell must hold a numeric level; DBNull or text makes CInt throw. For
             ' example, levels 1, 3 and 2 give 3.
             If CInt(row.Cells(0).Value) > foundHigh Then

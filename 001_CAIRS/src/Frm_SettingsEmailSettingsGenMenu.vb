@@ -45,7 +45,7 @@ Public Class Frm_SettingsEmailSettingsGenMenu
         ' for the details form.
         Dim m_frmSystemSettingsDetails As New Frm_SettingsSystemSettingsDetailsGenMenu(New FrmGenericEditMain.Callback(AddressOf CallBack), DisplayOptionForForm)
         Dim settingsSchema As New SystemSettings
-        Dim userid As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.User_Id)).Value.ToString
+        Dim userid As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.Setting_Name)).Value.ToString
         Dim systemSettingsCode As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.System_Setting_Description)).Value.ToString
 
         m_frmSystemSettingsDetails.ShowForm(userid, systemSettingsCode)
@@ -80,8 +80,8 @@ Public Class Frm_SettingsEmailSettingsGenMenu
     ''' </summary>
     Private Sub MaskTheEamilPassword()
         Dim schema As New SystemSettings
-        Dim systemSettingsCodeColumn As String = schema.Fn(SystemSettings.Fields.User_Id)
-        Dim systemSettingsTextColumn As String = schema.Fn(SystemSettings.Fields.SystemText)
+        Dim systemSettingsCodeColumn As String = schema.Fn(SystemSettings.Fields.Setting_Name)
+        Dim systemSettingsTextColumn As String = schema.Fn(SystemSettings.Fields.Setting_Value)
         Dim e As Infragistics.Win.UltraWinGrid.RowEnumerator = grdPickList.uGrid.Rows.GetEnumerator
         Do While e.MoveNext
             Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow = e.Current

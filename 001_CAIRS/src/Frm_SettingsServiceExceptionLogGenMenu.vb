@@ -42,8 +42,8 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
         imageListUsed.Images.Add("delete", My.Resources.Images.Service_Log_Delete_16)
         helper.ImageList = imageListUsed
 
-        helper.ActionItems.Delete = New MenuListHelper.MenuActions.ActionItem(Common.Actions.ServiceExceptionLog.DELETE.Key, 0, Nothing)
-        helper.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.ServiceExceptionLog.LIST.Key, 1, Nothing)
+        helper.ActionItems.Delete = New MenuListHelper.MenuActions.ActionItem(Common.Actions.ServiceExceptionLog.DELETE, 0, Nothing)
+        helper.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.ServiceExceptionLog.LIST, 1, Nothing)
 
         'Fill the listview with what you want to look at 
         helper.ViewList.Add(mc_System)
@@ -54,8 +54,8 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
 
     Public Overrides Sub SetDefaultActions()
         MyBase.SetDefaultActions()
-        SetAction(Common.Actions.ServiceExceptionLog.ClearSecurityLog.Key, True, 0, "Clear all errors")
-        SetAction(Common.Actions.ServiceExceptionLog.DELETE.Key, False, 0, "Delete log")
+        SetAction(Common.Actions.ServiceExceptionLog.Clear, True, 0, "Clear all errors")
+        SetAction(Common.Actions.ServiceExceptionLog.DELETE, False, 0, "Delete log")
     End Sub
 
     Private Shared mc_System As String
@@ -87,10 +87,10 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
             ' The simple list and both views load the same list action. The grouped views differ
             ' only through CreateTreeController_DetermineListAction.
             Case SimpleListKey
-                InitForm(Actions.ServiceExceptionLog.List.Key)
+                InitForm(Actions.ServiceExceptionLog.List)
 
             Case mc_System, mc_Message  'call your actions list here
-                InitForm(Actions.ServiceExceptionLog.List.Key) 'this one has the views on it...and the group by is not really used here
+                InitForm(Actions.ServiceExceptionLog.List) 'this one has the views on it...and the group by is not really used here
             Case Else
                 MyBase.DoViewGrouping(columnName)
         End Select
@@ -154,7 +154,7 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
             Case mc_System, mc_Message
                 ' The System and Message views switch to the summary action by appending
                 ' ".Summary" to the list key. Other views keep the key passed in.
-                Return Common.Actions.ServiceExceptionLog.LIST.Key & ".Summary"
+                Return Common.Actions.ServiceExceptionLog.LIST & ".Summary"
         End Select
 
         Return listActionKey
@@ -216,9 +216,9 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
 #Region "Menu Actions - Do Action"
     Public Overrides Sub DoAction(ByVal actionKey As String)
         Select Case actionKey
-            Case Common.Actions.ServiceExceptionLog.DELETE.Key
+            Case Common.Actions.ServiceExceptionLog.DELETE
                 DeleteTheSelectedRecord()
-            Case Common.Actions.ServiceExceptionLog.ClearSecurityLog.Key
+            Case Common.Actions.ServiceExceptionLog.Clear
                 ClearAllRecords()
         End Select
     End Sub
@@ -273,7 +273,7 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
             "Delete all error logs?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
             MessageBoxDefaultButton.Button2)
         If reply = Windows.Forms.DialogResult.Yes Then
-            model = New Unique.Utilities.ModelState(Common.Actions.ServiceExceptionLog.ClearSecurityLog.Key)
+            model = New Unique.Utilities.ModelState(Common.Actions.ServiceExceptionLog.Clear)
             WinController.TransferControl(model)
             ' ReturnValue holds the count removed. For example, 0 shows "No records to clear" and
             ' 12 shows "12 records cleared".
@@ -326,7 +326,7 @@ Public Class Frm_SettingsServiceExceptionLogGenMenu
 
         End If
         Dim rtn As Boolean
-        Dim model As Unique.Utilities.ModelState = New Unique.Utilities.ModelState(Common.Actions.ServiceExceptionLog.DELETE.Key)
+        Dim model As Unique.Utilities.ModelState = New Unique.Utilities.ModelState(Common.Actions.ServiceExceptionLog.DELETE)
         ' The delete is keyed only by the record GUID.
         model.HashTable.Add("GUID", recordGuid)
 

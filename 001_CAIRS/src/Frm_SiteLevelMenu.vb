@@ -15,8 +15,8 @@ Public Class Frm_SiteLevelMenu
         helper.BannerImage = My.Resources.Images.Sites_24
         helper.Caption = "Site Levels"
 
-        helper.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Actions.SiteLevel.LIST.Key, -1, Nothing)
-        helper.ActionItems.SelectRecord = New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionItem(Actions.SiteLevel.SELECT.Key, -1, Nothing)
+        helper.ActionItems.List = New MenuListHelper.MenuActions.ActionItem(Actions.SiteLevel.LIST, -1, Nothing)
+        helper.ActionItems.SelectRecord = New CAIRSMenuListForm.MenuListHelper.MenuActions.ActionItem(Actions.SiteLevel.SELECT, -1, Nothing)
 
         Return helper
 
@@ -36,7 +36,7 @@ Public Class Frm_SiteLevelMenu
 
         Select Case ActionKey
 
-            Case Actions.SiteLevel.INSERT.Key
+            Case Actions.SiteLevel.INSERT
                 CreateNewRecord()
             Case Else
                 MyBase.DoAction(ActionKey)
@@ -54,7 +54,7 @@ Public Class Frm_SiteLevelMenu
         MyBase.LoadData()
 
         'get the highest level for the tool key - for an insert
-        For Each row In dataGrid.Rows
+        For Each row In grdPickList.uGrid.Rows
             ' The first cell is read as the level. CInt throws when a cell is empty or
             ' non-numeric. For example, rows 1, 2 and 5 give 5.
             If CInt(row.Cells(0).Value) > highLevel Then
@@ -86,7 +86,7 @@ Public Class Frm_SiteLevelMenu
 
 
         'you can only insert into the first level added only...
-        SetAction(Actions.SiteLevel.INSERT.Key, True, -1, "Add Level")
+        SetAction(Actions.SiteLevel.INSERT, True, -1, "Add Level")
 
 
     End Sub

@@ -93,7 +93,7 @@ Public Class Frm_SwitchMain
         Public Shared Function PortName(switchType As SwitchType) As String
             Select Case switchType
                 Case SwitchType.EWSD : Return My.Resources.Messages.SwitchPortName_EWSD
-                Case SwitchType.CS2100, SwitchType.CS2001 : Return My.Resources.Messages.SwitchPortName_CS2100
+                Case SwitchType.CS2100, SwitchType.CS2000 : Return My.Resources.Messages.SwitchPortName_CS2100
                 Case SwitchType.CS1000_M1 : Return My.Resources.Messages.SwitchPortName_CS1000
                 Case Else : Return My.Resources.Messages.SwitchPortName
             End Select
@@ -537,7 +537,7 @@ Public Class Frm_SwitchMain
     ''' </summary>
     Protected Overrides Function ShowForm_LoadData(detailRecordGuid As Guid, parentRecordGuid As Guid, parentFieldName As String, Optional ByVal allowEditParent As Boolean = False) As Boolean
 
-        FrmGenericEditMain.m_detailRecordGUID = detailRecordGuid
+        Me.m_detailRecordGUID = detailRecordGuid
 
         m_frmDetails = CreateDetailsForm()
         Dim LoadingAsync As Boolean
@@ -654,7 +654,7 @@ Public Class Frm_SwitchMain
                 connectionTool = m_Toolbar.SettingsToolHelper.Group("Ports").Tools.Item(CustomKeys.PortShowView)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchPortName_EWSD
 
-            Case SwitchType.CS2100, SwitchType.CS2001
+            Case SwitchType.CS2100, SwitchType.CS2000
                 showCS2100Group = True
                 connectionTool = m_Toolbar.SettingsToolHelper.Group(CustomKeys.ClassOfServiceGroup).Tools.Item(CustomKeys.ShowClassOfService)
                 connectionTool.CustomizedCaption = My.Resources.Messages.SwitchClassOfServiceName
@@ -689,12 +689,12 @@ Public Class Frm_SwitchMain
                 ' and configured sets. None, Legacy and Synch change nothing.
                 setPreference = GetStandardSetPreference()
                 Select Case setPreference
-                    Case StandardSetPreference.None
-                    Case StandardSetPreference.LegacyNew
+                    Case StandardSetPreference.Automatic_by_Switch_Type
+                    Case StandardSetPreference.Both_Classic_and_Standard_Sets
                         showAvayaData = True
-                    Case StandardSetPreference.Legacy
-                    Case StandardSetPreference.Synch
-                    Case StandardSetPreference.Smart
+                    Case StandardSetPreference.Use_Classic_UI
+                    Case StandardSetPreference.Use_Standard_Sets
+                    Case StandardSetPreference.Use_Classic_with_Standard_Directory
                         showReportMenu = False
                         showAvayaData = True
                         showConfiguredSetGroup = False
@@ -1040,9 +1040,9 @@ Public Class Frm_SwitchMain
             'New versus Classic settings only apply for Avaya switch types
             Dim preference As StandardSetPreference = GetStandardSetPreference()
             Select Case preference
-                Case StandardSetPreference.None : Return False
-                Case StandardSetPreference.Legacy : Return False
-                Case StandardSetPreference.Synch : Return False
+                Case StandardSetPreference.Automatic_by_Switch_Type : Return False
+                Case StandardSetPreference.Use_Classic_UI : Return False
+                Case StandardSetPreference.Use_Standard_Sets : Return False
                 Case Else : Return True
             End Select
         End If
@@ -1997,7 +1997,7 @@ Public Class Frm_SwitchMain
 
         Dim oValue As Object = AMC.CurrentFieldValue(Schema.Switch.Fields.Standard_Set_Preference.ToString, True, False, False)
         If oValue Is Nothing OrElse IsDBNull(oValue) Then
-            retVal = StandardSetPreference.None
+            retVal = StandardSetPreference.Automatic_by_Switch_Type
         Else
             retVal = CType(CByte(oValue), StandardSetPreference)
         End If
@@ -2124,7 +2124,7 @@ Public Class Frm_SwitchMain
             Else
                 ' Keeps the shared detail record Guid in step with the saved record before the
                 ' child views save against it.
-                FrmGenericEditMain.m_detailRecordGUID = m_frmDetails.GuidFieldValue
+                Me.m_detailRecordGUID = m_frmDetails.GuidFieldValue
             End If
         End If
         ' The offer is made only on the first save of a new EWSD switch, and only if the set has

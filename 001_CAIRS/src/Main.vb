@@ -18,6 +18,8 @@ Public Module Main
     Public Property IsRunning As Boolean
     ''' <summary>True when the program must close without asking the user.</summary>
     Public Property ForceClose As Boolean
+    ''' <summary>The text a list's search bar shows while its data is fetched again.</summary>
+    Public Const g_sTransferWaitMsg As String = "Retrieving data . . .  Please wait."
 
     ''' <summary>
     ''' How many copies of this program the user is running, this one included.

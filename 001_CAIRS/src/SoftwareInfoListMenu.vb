@@ -70,7 +70,7 @@ Public Class SoftwareInfoListMenu
         AddNewRow(tbl, "Client Version", My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor)
         AddNewRow(tbl, "Client Patch", My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision)
 
-        Me.dataGrid.DataSource = tbl
+        Me.grdPickList.uGrid.DataSource = tbl
     End Sub
 
     ''' <summary>
@@ -97,9 +97,9 @@ Public Class SoftwareInfoListMenu
             WinController.TransferControl(ms)
             Dim ds As DataSet = CType(ms.HashTable("DataSet"), DataSet)
             If ADOMod.IsDatasetWithRows(ds) Then
-                retVal = "Database Version: " & ds.Tables(0).Rows(0)(Common.Schema.Version.Fields.Version.ToString).ToString
-                If ds.Tables(0).Rows(0)(Common.Schema.Version.Fields.Date.ToString) IsNot DBNull.Value Then
-                    retVal &= " ,Date: " & ds.Tables(0).Rows(0)(Common.Schema.Version.Fields.Date.ToString).ToString
+                retVal = "Database Version: " & ds.Tables(0).Rows(0)(Common.Schema.Version.Fields.Version_Number.ToString).ToString
+                If ds.Tables(0).Rows(0)(Common.Schema.Version.Fields.Conversion_Date.ToString) IsNot DBNull.Value Then
+                    retVal &= " ,Date: " & ds.Tables(0).Rows(0)(Common.Schema.Version.Fields.Conversion_Date.ToString).ToString
                 End If
             End If
         Catch ex As Exception

@@ -130,4 +130,12 @@ Public Class WinController
         Return TransferControl(unlockModel, parentForm, showErrors)
     End Function
 
+    ''' <summary>
+    ''' Model state key parts the client's controller reads; CreateForeignModelKey("SearchController",
+    ''' SearchGroup) gives ModelState.Key_SearchController_SearchGroup.
+    ''' </summary>
+    Public Class ModelStateKeys
+        Public Const SearchGroup As String = "SearchGroup"
+    End Class
+
 End Class

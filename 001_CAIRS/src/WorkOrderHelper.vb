@@ -25,12 +25,12 @@ Public Class WorkOrderHelper
       Dim dSet As DataSet = CType(m_objWorkOrder.ModelStateLoadOrder.HashTable("DataSet"), DataSet)
       Dim objWCV As New Common.Schema.View.WorkCenterView
       Dim workCenterField As String = objWCV.Fn(Common.Schema.View.WorkCenterView.Fields.DisplayName)
-      Dim dataTable As DataTable = dSet.Tables(Unique.CAIRS.DAO.Displays.DropDownTableName(workCenterField))
+      Dim dataTable As DataTable = dSet.Tables(Displays.DropDownTableName(workCenterField))
       Dim column As Infragistics.Win.UltraWinGrid.UltraGridColumn = GridBandWorkCenterFields.Columns(workCenterField)
 
       ' The list comes from the drop-down table named after the work-center display field.
       ' DropDownList style then limits the cell to those items.
-      column.ValueList = Unique.CAIRS.DAO.Displays.BuildDropdownFromDataTable(dataTable, Nothing, Infragistics.Win.UltraWinGrid.ColumnStyle.Default)
+      column.ValueList = Displays.BuildDropdownFromDataTable(dataTable, Nothing, Infragistics.Win.UltraWinGrid.ColumnStyle.Default)
       column.Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
 
       ' Only data rows of band 1 are visited. Cell 6 holds the field kind, cell 7 the table or
@@ -47,12 +47,12 @@ Public Class WorkOrderHelper
             Select Case GetCustomFieldType(dSet, dependencyField)
                ' TreeView rows keep the default editor. So do fields not found in
                ' WorkFlowCustomField, since GetCustomFieldType falls back to TreeView.
-               Case WorkFlowCustomField.Type.TreeView
+               Case WorkFlowCustomField.Type.Text
                Case WorkFlowCustomField.Type.YesNo
                   ugrdRow.Cells(8).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox
                   ' A DBNull value is replaced with False so the check box starts from a Boolean.
                   If ugrdRow.Cells(8).Value Is DBNull.Value Then ugrdRow.Cells(8).Value = False
-               Case WorkFlowCustomField.Type.Date_
+               Case WorkFlowCustomField.Type.EntryDate
                   ugrdRow.Cells(8).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Date
                Case WorkFlowCustomField.Type.DropDown
                   Dim dropdownVL As New Infragistics.Win.ValueList
@@ -82,7 +82,7 @@ Public Class WorkOrderHelper
             Return datarow(3)
          End If
       Next
-      Return WorkFlowCustomField.Type.TreeView
+      Return WorkFlowCustomField.Type.Text
 
    End Function
 
@@ -128,10 +128,10 @@ Public Class WorkOrderHelper
       ' Every order field linked to this table takes its DisplayValue from the record column named
       ' by its KeyDisplayName. Several fields can draw on the same record.
       For Each drowWorkOrder As DataRow In dataSetMain.Tables(wof.TableName).Rows
-         If drowWorkOrder(wof.Fn(Common.Schema.WorkOrderField.Fields.ComponentTable, False)).ToString = dataTableName Then
+         If drowWorkOrder(wof.Fn(Common.Schema.WorkOrderField.Fields.Table_Name, False)).ToString = dataTableName Then
 
-            Dim keyFieldName As String = drowWorkOrder(wodf.Fn(Common.Schema.View.WorkOrderDataField.Fields.KeyDisplayName)).ToString
-            drowWorkOrder(wof.Fn(Common.Schema.WorkOrderField.Fields.DisplayValue, False)) = drow(keyFieldName)
+            Dim keyFieldName As String = drowWorkOrder(wodf.Fn(Common.Schema.View.WorkOrderDataField.Fields.DisplayName)).ToString
+            drowWorkOrder(wof.Fn(Common.Schema.WorkOrderField.Fields.Value, False)) = drow(keyFieldName)
          End If
       Next
    End Sub

@@ -32,7 +32,7 @@ Public Class WorkOrderLegacyLoadManager
         Throw New Exception("Can't update related records.  Call administrator", ex)
       End Try
       Dim ds As DataSet = DirectCast(model.HashTable("DataSet"), DataSet)
-      m_dtRelatedRecords = ds.Tables(NameOf(Unique.CAIRS.Common.Schema.WorkOrderCompLastActionView).ToString)
+      m_dtRelatedRecords = ds.Tables(NameOf(Unique.CAIRS.Common.Schema.View.WorkOrderCompLastActionView).ToString)
     End If
     Return m_dtRelatedRecords
   End Function

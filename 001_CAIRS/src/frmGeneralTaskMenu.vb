@@ -94,22 +94,22 @@ Public Class frmGeneralTaskMenu
         '----------------------------------------
         Select Case m_lastViewLoaded
             Case CustomViewList.OpenTasks
-                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.UCMASTER_Datecomplete.ToString, " IS ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Close_Date.ToString, " IS ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             Case CustomViewList.ClosedTasks
-                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.UCMASTER_Datecomplete.ToString, " IS NOT ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Close_Date.ToString, " IS NOT ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             Case CustomViewList.AllTasks
 
             Case CustomViewList.TasksPastDue
                 ' Compares against midnight today, so a task due today is not yet past due. For
                 ' example, at 14:30 on the 10th only due dates on the 9th or earlier match.
-                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.UCMASTER_Duedate.ToString, "<", DateTime.Now.Date, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.UCMASTER_Datecomplete.ToString, " IS ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Due_Date.ToString, "<", DateTime.Now.Date, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+                search.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.GeneralTaskMain.Fields.Close_Date.ToString, " IS ", DBNull.Value, DbType.Object, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             Case CustomViewList.OpenOrders
                 Dim view = (New Unique.CAIRS.Common.Display.Keys.GeneralTaskOrderList.DisplayList).SchemaRef
                 ' Open orders need conditions on both the order's completed time and the task's
                 ' completion date in the order list view.
-                search.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(view.Fn(Unique.CAIRS.Common.Schema.View.GeneralTaskOrderList.Fields.CompletedDateTime, False), True))
-                search.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(view.Fn(Unique.CAIRS.Common.Schema.View.GeneralTaskOrderList.Fields.datecomplete, False), False))
+                search.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(view.Fn(Unique.CAIRS.Common.Schema.View.GeneralTaskOrderList.Fields.Order_Trouble_Close_Date, False), True))
+                search.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(view.Fn(Unique.CAIRS.Common.Schema.View.GeneralTaskOrderList.Fields.Close_Date, False), False))
             Case CustomViewList.AllOrders
 
             Case CustomViewList.OpenNotes

@@ -62,19 +62,19 @@ Public Class frmListRelatedOrdersAndTroubles
         m_ComponentGUID = searchGuid
         Dim vwRelatedOrders As New RelatedOrdersAndTroubles
         Dim UserSearchModel As New ModelState("WorkOrder.LIST.GETRELATEDORDERSANDTROUBLES")
-        Dim UserSearchGroup As New Group(SearchOperator.AndMe)
+        Dim UserSearchGroup As New Group(SearchOperator.[AND])
         'Group
-        Dim debarGrp As New Unique.Utilities.Search.Group(SearchOperator.OrMe)
+        Dim debarGrp As New Unique.Utilities.Search.Group(SearchOperator.[OR])
         ' The three statuses are ORed in their own group. That group is ANDed with the component
         ' match, so a row must belong to this component and have one of these statuses.
         With debarGrp
-            .AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Status), "=", "Open", DbType.String, "", SimpleSqlFunctionType.None))
-            .AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Status), "=", "OnHold", DbType.String, "", SimpleSqlFunctionType.None))
-            .AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Status), "=", "Complete", DbType.String, "", SimpleSqlFunctionType.None))
+            .AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Current_Status), "=", "Open", DbType.String, "", SimpleSqlFunctionType.None))
+            .AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Current_Status), "=", "OnHold", DbType.String, "", SimpleSqlFunctionType.None))
+            .AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Current_Status), "=", "Complete", DbType.String, "", SimpleSqlFunctionType.None))
         End With
         UserSearchGroup.AddGroupToSearch(debarGrp)
 
-        UserSearchGroup.AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.Asset_Guid), "=", m_ComponentGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
+        UserSearchGroup.AddItemToSearch(New Item(vwRelatedOrders.Fn(RelatedOrdersAndTroubles.Fields.RecordGUID), "=", m_ComponentGUID, DbType.Guid, "", SimpleSqlFunctionType.None))
 
         ' The controller reads the search from this key and puts its result back in the same table
         ' under "DataSet".

@@ -298,7 +298,7 @@ Public Class FrmProjectPackages
         ' Clone copies the schema and the table name but no rows, so the result table keeps the
         ' source table's name.
         Dim selectedRows As DataTable = myPrimaryDataTable.Clone
-        Dim strSelected As String = Common.Schema.View.WorkPackageSelectionList.AdditionalFields.FLD_SELECTED.ToString
+        Dim strSelected As String = Common.Schema.View.WorkPackageSelectionList.AdditionalFields.Selected.ToString
         Dim selectedOrdinal As Integer = myPrimaryDataTable.Columns(strSelected).Ordinal
 
         'Loop over rows to find out what should be updated correctly
@@ -363,13 +363,13 @@ Public Class FrmProjectPackages
         Try
             If TypeOf whichAction Is Common.Actions.WorkOrderProjectResourceApproval Then
                 oStatusView = New Common.Schema.WorkProjectRMApproval
-                strFieldName = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.EVENT_GUID, False)
-                strFieldStatus = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.EVENT_TYPE_BYTE, False)
-                strFieldValue = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.NOTE, False)
-                strFieldDate = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.DT_NOTE, False)
-                strFieldUser = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.USRMANGR_GUID, False)
-                strFieldWorkOrderGUID = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.WRK_NOTE_GUID, False)
-                sStatusError = Common.Schema.View.WorkPackageList.Fields.APPVL_RMNGR_STATUS_BYTE.ToString
+                strFieldName = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.GUID, False)
+                strFieldStatus = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.Approval_Status, False)
+                strFieldValue = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.Notes, False)
+                strFieldDate = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.Review_Date, False)
+                strFieldUser = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.ResourceManagerGUID, False)
+                strFieldWorkOrderGUID = oStatusView.Fn(Common.Schema.WorkProjectRMApproval.Fields.WorkOrderProjectGUID, False)
+                sStatusError = Common.Schema.View.WorkPackageList.Fields.Resource_Approval_Status.ToString
             Else
                 Throw New ArgumentException(NO_APPROVAL_ACTION_ERROR)
             End If
@@ -393,7 +393,7 @@ Public Class FrmProjectPackages
             For Each drPackage As DataRow In myDataTable.Rows
                 Dim packageStatus As Common.Schema.WorkProjectRMApproval.ApprovalStatus = _
                     CType(CByte(drPackage.Item(sStatusError)), Common.Schema.WorkProjectRMApproval.ApprovalStatus)
-                Dim workOrderGuid As Guid = GuidHelper.ObjectToGuid(drPackage.Item(Common.Schema.View.WorkPackageList.Fields.WRK_ODR_GUID.ToString))
+                Dim workOrderGuid As Guid = GuidHelper.ObjectToGuid(drPackage.Item(Common.Schema.View.WorkPackageList.Fields.OrderGUID.ToString))
                 ' Any package that is already approved, or already has a work order, is dropped
                 ' whatever the requested status is. Already-cancelled rows are dropped only when
                 ' cancelling, and already-rejected rows only when rejecting.
@@ -566,7 +566,7 @@ Public Class FrmProjectPackages
             Dim WriteResolutionDateInOrder As Boolean = True
 
             For Each drPackage As DataRow In dtPackages.Rows
-                packageStatus = CType(CByte(drPackage.Item(Common.Schema.View.WorkPackageList.Fields.APPVL_RMNGR_STATUS_BYTE.ToString)), Common.Schema.WorkProjectRMApproval.ApprovalStatus)
+                packageStatus = CType(CByte(drPackage.Item(Common.Schema.View.WorkPackageList.Fields.Resource_Approval_Status.ToString)), Common.Schema.WorkProjectRMApproval.ApprovalStatus)
                 If packageStatus <> Common.Schema.WorkProjectRMApproval.ApprovalStatus.Rejected Then
                     WriteResolutionDateInOrder = False
                     Exit For
@@ -587,9 +587,9 @@ Public Class FrmProjectPackages
 
         ' When the close sets a project completion time, it is copied into the header's display
         ' row so the form shows it without reloading.
-        If objPrimaryMS_closePackage.HashTable.Contains(Common.Schema.WorkProject.Fields.WRK_CMPL_TM.ToString) Then
-            Dim completionDate As Date = CDate(objPrimaryMS_closePackage.HashTable(Common.Schema.WorkProject.Fields.WRK_CMPL_TM.ToString))
-            amcSubFormDerived.DisplayTable.Rows(0).Item(Common.Schema.WorkProject.Fields.WRK_CMPL_TM.ToString) = completionDate
+        If objPrimaryMS_closePackage.HashTable.Contains(Common.Schema.WorkProject.Fields.Project_Close_Date.ToString) Then
+            Dim completionDate As Date = CDate(objPrimaryMS_closePackage.HashTable(Common.Schema.WorkProject.Fields.Project_Close_Date.ToString))
+            amcSubFormDerived.DisplayTable.Rows(0).Item(Common.Schema.WorkProject.Fields.Project_Close_Date.ToString) = completionDate
         End If
     End Sub
 
@@ -597,12 +597,12 @@ Public Class FrmProjectPackages
         Dim oViewSelect As New Common.Schema.View.WorkPackageSelectionList
         For Each drPackage As DataRow In dtPackage.Rows
             Dim strFileToBeAttachedGUID As Guid
-            strFileToBeAttachedGUID = GuidHelper.ObjectToGuid(drPackage.Item(oViewSelect.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_PKG_GUID, False)))
+            strFileToBeAttachedGUID = GuidHelper.ObjectToGuid(drPackage.Item(oViewSelect.Fn(Common.Schema.View.WorkPackageList.Fields.GUID, False)))
             ' Rows missing either the package GUID or the order GUID are skipped, so a move is
             ' requested only when both ends are known.
             If strFileToBeAttachedGUID = Guid.Empty Then Continue For
             Dim attachFileToOrderGUID As Guid
-            attachFileToOrderGUID = GuidHelper.ObjectToGuid(drPackage.Item(oViewSelect.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_ODR_GUID, False)))
+            attachFileToOrderGUID = GuidHelper.ObjectToGuid(drPackage.Item(oViewSelect.Fn(Common.Schema.View.WorkPackageList.Fields.OrderGUID, False)))
             If attachFileToOrderGUID = Guid.Empty Then Continue For
 
             Dim objAMC As New ModelState("FileAttachments.UPDATE.MoveAttachments")
@@ -757,7 +757,7 @@ Public Class FrmProjectPackages
     Private Function CreateSubOrderSearchFilter() As Group
         Dim searchFilter As New Group(SearchOperator.And)
         Dim oView As New Common.Schema.View.WorkPackageSelectionList
-        Dim statusFld As String = oView.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_ODR_STATUS_BYTE, False)
+        Dim statusFld As String = oView.Fn(Common.Schema.View.WorkPackageList.Fields.Order_Status, False)
         Dim searchItem As Item
         ' Text that matches no case leaves the group empty, which applies no filter.
         Select Case Me.cboFilterForRows.Text
@@ -893,34 +893,34 @@ Public Class FrmProjectPackages
             'Open work order or trouble ticket
 
             Dim schPackage As New Common.Schema.View.WorkPackageList
-            Dim PKG_TYPE_CD As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.PKG_TYP_BYTE, False)
-            Dim PKG_ACTN_BYTE As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.PKG_ACTN_BYTE, False)
-            Dim PKG_GUID As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_PKG_GUID, False)
-            Dim RAISES_TRBL_FLAG As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.RAISES_TRBL_TICKET_FLAG, False)
+            Dim PKG_TYPE_CD As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.Package_Type, False)
+            Dim PKG_ACTN_BYTE As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.Package_Action, False)
+            Dim PKG_GUID As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.GUID, False)
+            Dim RAISES_TRBL_FLAG As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.Is_Trouble_Ticket, False)
 
-            Dim packageGuid As Guid = CType(e.Row.Cells(schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_PKG_GUID, False)).Value, Guid)
+            Dim packageGuid As Guid = CType(e.Row.Cells(schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.GUID, False)).Value, Guid)
             ' A cell that is not a valid byte falls back to Add for the action and GeneralTask for
             ' the type.
-            Dim packageAction As Common.Schema.ConfigurationPackage.PackageAction = CType(ConvHelper.TryByte(e.Row.Cells(PKG_ACTN_BYTE).Value, CByte(Common.Schema.ConfigurationPackage.PackageAction.Add)), Common.Schema.ConfigurationPackage.PackageAction)
+            Dim packageAction As Common.Schema.ConfigurationPackage.PackageAction = CType(ConvHelper.TryByte(e.Row.Cells(PKG_ACTN_BYTE).Value, CByte(Common.Schema.ConfigurationPackage.PackageAction.New_Service)), Common.Schema.ConfigurationPackage.PackageAction)
             Dim packageType As Common.Schema.ConfigurationPackage.PackageType = CType(ConvHelper.TryByte(e.Row.Cells(PKG_TYPE_CD).Value, CByte(Common.Schema.ConfigurationPackage.PackageType.General_Task)), Common.Schema.ConfigurationPackage.PackageType)
 
             Dim currentRowManager As CAIRS.ControlUtilities.GridTreeController.UniqueRowManager = Me.m_treePackages.RowManagerForGridRow(e.Row)
 
             If OrderClickAction = SubOrderClickAction.SubOrder Then
-                Dim WO_GUID_COLUMN As String = Common.Schema.View.WorkPackageList.Fields.WRK_ODR_GUID.ToString
+                Dim WO_GUID_COLUMN As String = Common.Schema.View.WorkPackageList.Fields.OrderGUID.ToString
                 Dim ORDER_GUID As Guid = GuidHelper.ObjectToGuid(currentRowManager.RelatedDataRow(WO_GUID_COLUMN))
                 Dim RAISES_ISSUE As Boolean = ConvHelper.TryBoolean(currentRowManager.RelatedDataRow(RAISES_TRBL_FLAG), False)
 
                 ' With no order yet, a package that is neither Approved nor Closed only gets a
                 ' message. Otherwise an order is created on the spot.
                 If ORDER_GUID = Guid.Empty Then
-                    Dim approvalStatus As Common.Schema.WorkProjectRMApproval.ApprovalStatus = CType(CByte(currentRowManager.RelatedDataRow(Common.Schema.View.WorkPackageList.Fields.APPVL_RMNGR_STATUS_BYTE.ToString)), Common.Schema.WorkProjectRMApproval.ApprovalStatus)
+                    Dim approvalStatus As Common.Schema.WorkProjectRMApproval.ApprovalStatus = CType(CByte(currentRowManager.RelatedDataRow(Common.Schema.View.WorkPackageList.Fields.Resource_Approval_Status.ToString)), Common.Schema.WorkProjectRMApproval.ApprovalStatus)
                     If PackageNeedsApproval(approvalStatus) = True Then
                         DisplayMessage.ShowMessage("There is no order related to this row.  This package may need to be approved by a TCO or Resource Manager.", MsgBoxStyle.Information, Nothing)
                     Else
                         Dim createOrderMS As New ModelState("PortalRequest.INSERT.Orders")
                         createOrderMS.HashTable("DataSet") = Me.DataSetInModel
-                        createOrderMS.HashTable("GUID") = GuidHelper.ObjectToGuid(currentRowManager.RelatedDataRow(Common.Schema.View.WorkPackageList.Fields.WRK_PKG_GUID.ToString))
+                        createOrderMS.HashTable("GUID") = GuidHelper.ObjectToGuid(currentRowManager.RelatedDataRow(Common.Schema.View.WorkPackageList.Fields.GUID.ToString))
 
                         If TransferControl(createOrderMS, Me, True) = True Then
                             ORDER_GUID = GuidHelper.ObjectToGuid(createOrderMS.HashTable.Item(WO_GUID_COLUMN))
@@ -931,9 +931,9 @@ Public Class FrmProjectPackages
                             RAISES_ISSUE = ConvHelper.TryBoolean(createOrderMS.HashTable.Item(RAISES_TRBL_FLAG), False)
                             currentRowManager.RelatedUltraDataRow.Item(RAISES_TRBL_FLAG) = RAISES_ISSUE
 
-                            Dim WO_ODR_NUM As String = Common.Schema.View.WorkPackageList.Fields.WRK_ODR_NUM.ToString
+                            Dim WO_ODR_NUM As String = Common.Schema.View.WorkPackageList.Fields.Order_Number.ToString
                             currentRowManager.RelatedUltraDataRow.Item(WO_ODR_NUM) = createOrderMS.HashTable.Item(WO_ODR_NUM)
-                            RAISES_ISSUE = ConvHelper.TryBoolean(currentRowManager.RelatedDataRow(schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.RAISES_TRBL_TICKET_FLAG, False)), False)
+                            RAISES_ISSUE = ConvHelper.TryBoolean(currentRowManager.RelatedDataRow(schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.Is_Trouble_Ticket, False)), False)
                         End If
                     End If
                 End If
@@ -949,7 +949,7 @@ Public Class FrmProjectPackages
                     DisplayMessage.ShowMessage("The selected package has not been approved yet.  The package must be approved before any work can be performed.", MsgBoxStyle.Information, Nothing)
                     Exit Sub
                 End If
-                Dim myWorkOrderInfoForPackage As New Common.WorkOrderInfo(myWorkOrderInfo.WorkOrderInfo, myWorkOrderInfo.ProjectGUID <> Guid.Empty)
+                Dim myWorkOrderInfoForPackage As New Common.WorkOrderInfo(myWorkOrderInfo.bc, myWorkOrderInfo.ProjectGUID <> Guid.Empty)
                 myWorkOrderInfoForPackage.PackageGUID = packageGuid
 
                 Dim objPackageFieldsMS As New ModelState("WorkProjectPackageFields.LIST")
@@ -962,9 +962,9 @@ Public Class FrmProjectPackages
                 Select Case packageType
                     Case Common.Schema.ConfigurationPackage.PackageType.Circuit
                         DoubleClickPackage_Circuit(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
-                    Case Common.Schema.ConfigurationPackage.PackageType.General
+                    Case Common.Schema.ConfigurationPackage.PackageType.Set_Device
                         DoubleClickPackage_SetDevice(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
-                    Case Common.Schema.ConfigurationPackage.PackageType.AuthCode
+                    Case Common.Schema.ConfigurationPackage.PackageType.Authorization_Code
                         DoubleClickPackage_AuthCode(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
                     Case Common.Schema.ConfigurationPackage.PackageType.Cell_Phone
                         DoubleClickPackage_CellPhone(e.Row, schPackage, myWorkOrderInfoForPackage, packageAction)
@@ -986,7 +986,7 @@ Public Class FrmProjectPackages
     ''' added later, needs approval.
     ''' </summary>
     Private Function PackageNeedsApproval(ByVal approvalStatus As Common.Schema.WorkProjectRMApproval.ApprovalStatus) As Boolean
-        If approvalStatus = Common.Schema.WorkProjectRMApproval.ApprovalStatus.Closed Then Return False
+        If approvalStatus = Common.Schema.WorkProjectRMApproval.ApprovalStatus.Cancelled Then Return False
         If approvalStatus = Common.Schema.WorkProjectRMApproval.ApprovalStatus.Approved Then Return False
         Return True
     End Function
@@ -996,8 +996,8 @@ Public Class FrmProjectPackages
     ''' keeps the values from the WorkPackageList columns.
     ''' </summary>
     Private Sub DoubleClickPackage__SetWorkOrderInfo(ByVal frmMain As FrmGenericEditMain, ByVal gridRow As UltraGridRow, ByVal schPackage As Common.Schema.View.WorkPackageList, ByVal myWorkOrderInfo As Common.WorkOrderInfo, ByVal actionType As Common.Schema.ConfigurationPackage.PackageAction)
-        Dim workOrdGuidCol As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_ODR_GUID, False)
-        Dim workOrdNumCol As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.WRK_ODR_NUM, False)
+        Dim workOrdGuidCol As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.OrderGUID, False)
+        Dim workOrdNumCol As String = schPackage.Fn(Common.Schema.View.WorkPackageList.Fields.Order_Number, False)
 
         Dim workOrderGUID As Guid = GuidHelper.ObjectToGuid(gridRow.Cells(workOrdGuidCol).Value)
         Dim workOrderNumber As String = CStr(gridRow.Cells(workOrdNumCol).Value)
@@ -1022,7 +1022,7 @@ Public Class FrmProjectPackages
         ' An empty record GUID opens a new-record form only for Add actions. For any other action
         ' it means the linked record is gone.
         If recordGuid = Guid.Empty Then
-            If actionType = Common.Schema.ConfigurationPackage.PackageAction.Add Then
+            If actionType = Common.Schema.ConfigurationPackage.PackageAction.New_Service Then
                 If frmMain.ShowAddNewForm() = False Then
                     frmMain.Dispose()
                     frmMain = Nothing
@@ -1148,7 +1148,7 @@ Public Class FrmProjectPackages
             frmSetDevEdit.WorkOrderNumber = workOrderNumber
 
             If setMainGuid = Guid.Empty Then
-                If actionType = Common.Schema.ConfigurationPackage.PackageAction.Add Then
+                If actionType = Common.Schema.ConfigurationPackage.PackageAction.New_Service Then
                     frmSetDevEdit.ShowAddNewForm(New FrmGenericEditMain.Callback(AddressOf ReloadPackages))
                 Else
                     DisplayMessage.ShowMessage(Me, "The set device related to this package has been deleted.",
@@ -1172,7 +1172,7 @@ Public Class FrmProjectPackages
         'grid, so you should not introduce ANY cell click actions on the grid to avoid
         'messing up the toggle for the press button.
         Dim newState As Nullable(Of Boolean) = Nothing
-        Dim selectionField As String = Common.Schema.View.WorkPackageSelectionList.AdditionalFields.FLD_SELECTED.ToString
+        Dim selectionField As String = Common.Schema.View.WorkPackageSelectionList.AdditionalFields.Selected.ToString
         For Each objRow As Infragistics.Win.UltraWinGrid.UltraGridRow In m_grdPackages.Rows
             ' The first row decides the direction. If it is unselected, every row becomes
             ' selected; otherwise every row is cleared. For example, with rows [False, True, True]

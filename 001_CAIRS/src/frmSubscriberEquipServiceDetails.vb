@@ -30,7 +30,7 @@ Public Class frmSubscriberEquipServiceDetails
     End Sub
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
         'get billed assignment guid
-        Dim bilAssignmentGuid As Guid = CType(amcDetails.CurrentFieldValue(SubscriberBillingAccountView.Fields.BilledAssignmentGUID.ToString, True), Guid)
+        Dim bilAssignmentGuid As Guid = CType(amcDetails.CurrentFieldValue(SubscriberBillingAccountView.Fields.BillingAccountGUID.ToString, True), Guid)
         ShowSetDevicesControl1.LoadList(bilAssignmentGuid)
 
         cntEquipmentAndServices.LoadData(BilledAssignmentGUIDInModel)
@@ -45,7 +45,7 @@ Public Class frmSubscriberEquipServiceDetails
     Private Sub TemplateCellUpdated(ByVal sender As Object, ByVal e As CellEventArgs)
         ' Null cells are not validated; an invalid address is reported and the cell is reset to
         ' DBNull.
-        If e.Cell.Column.Key = SubscriberBillingAccountView.Fields.IntEmailAddress.ToString AndAlso e.Cell.Value IsNot DBNull.Value Then
+        If e.Cell.Column.Key = SubscriberBillingAccountView.Fields.Email_Address.ToString AndAlso e.Cell.Value IsNot DBNull.Value Then
             If Not StringManip.ValidateEmailAddress(e.Cell.Value.ToString) Then
                 MsgBox("Email entered is invalid")
                 e.Cell.Value = DBNull.Value

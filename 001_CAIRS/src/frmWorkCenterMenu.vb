@@ -1,5 +1,6 @@
 Imports Unique.Utilities
 Imports Unique.CAIRS.Common.Actions
+Imports Unique.CAIRS.Common
 
 Public Class frmWorkCenterMenu
     Inherits CAIRSMenuListForm

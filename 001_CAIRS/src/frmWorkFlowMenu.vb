@@ -48,8 +48,8 @@ Public Class frmWorkFlowMenu
     ''' Shared because its result is passed to MyBase.New, before any instance field exists.
     ''' </summary>
     Private Shared Function GetSettings(ByVal e As NewCAIRSMenuFormEventArgs) As MenuListHelper
-        Dim act As CAIRS.Common.Actions.WorkFlowMain
-        act = New CAIRS.Common.Actions.WorkFlowMain()
+        Dim act As Unique.CAIRS.Common.Actions.WorkFlowMain
+        act = New Unique.CAIRS.Common.Actions.WorkFlowMain()
         Dim settings As MenuListHelper
         settings = New MenuListHelper(act)
         If e.DisplayOptionForForm = FormDisplayOptions.Disabled Then
@@ -211,10 +211,10 @@ Public Class frmWorkFlowMenu
     ''' security setup.
     ''' </summary>
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
-        Dim secAct As CAIRS.Common.Actions.ActionSecurityGroup
-        secAct = New CAIRS.Common.Actions.ActionSecurityGroup(New CAIRS.Common.Actions.WorkFlowMain())
-        secAct.AddActionClass(New CAIRS.Common.Actions.FormLayout, "Form Layout")
-        secAct.AddActionClass(New CAIRS.Common.Actions.FormSharedLayout, "Form Layout")
+        Dim secAct As Unique.CAIRS.Common.Actions.ActionSecurityGroup
+        secAct = New Unique.CAIRS.Common.Actions.ActionSecurityGroup(New Unique.CAIRS.Common.Actions.WorkFlowMain())
+        secAct.AddActionClass(New Unique.CAIRS.Common.Actions.FormLayout, "Form Layout")
+        secAct.AddActionClass(New Unique.CAIRS.Common.Actions.FormSharedLayout, "Form Layout")
         Return secAct
     End Function
 
@@ -250,8 +250,8 @@ Public Class frmWorkFlowMenu
         ' frame Seq to find their parent time frame.
         m_bandWorkCenters = m_bandTimeFrame.AddChildBand(New UniqueActionSet("WorkFlowMain.LIST.WorkCenters"), False)
         m_bandWorkCenters.ParentRowSearchColumns.Add( _
-                New UniqueModelStateItem(WFTF.Fn(WorkFlowTimeFrame.Fields.WorkFlowMainGUID), "GUID"))
-        m_bandWorkCenters.ParentRowSearchColumns.Add(New UniqueModelStateItem(WFTF.Fn(WorkFlowTimeFrame.Fields.Seq)))
+                New UniqueModelStateItem(WFTF.Fn(WorkFlowTimeFrame.Fields.WorkFlowGUID), "GUID"))
+        m_bandWorkCenters.ParentRowSearchColumns.Add(New UniqueModelStateItem(WFTF.Fn(WorkFlowTimeFrame.Fields.Time_Frame)))
 
         ' Components and data fields are sibling bands under the work center. Each is keyed by
         ' the work center view GUID, sent as "GUID".

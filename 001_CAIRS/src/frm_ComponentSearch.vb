@@ -267,7 +267,7 @@ Public Class frm_ComponentSearch
             ElseIf SelectedComponent = "AS5300Sets" Then
                 componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.AS5300MenuList.Fields.Set_Number.ToString))
             ElseIf SelectedComponent = "CiscoSets" Then
-                componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.CiscoMenuListPrimary.Fields.Set_Number.ToString))
+                componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.CiscoMenuListPrimary.Fields.Directory_Number.ToString))
             ElseIf SelectedComponent = "StandardSetDevice" Then
                 componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.StandardSetPrimaryNumber.Fields.SearchNumber.ToString))
             End If
@@ -298,7 +298,7 @@ Public Class frm_ComponentSearch
             End If
 
         Catch ex As Exception
-            Me.DisplayMessage.ShowErrorForm(Me, ex)
+            DisplayMessage.ShowErrorForm(Me, ex)
 
         End Try
     End Sub
@@ -336,11 +336,11 @@ Public Class frm_ComponentSearch
         ' Combined filter: (WorkOrderStatus = "Open" OR WorkOrderStatus = "OnHold") AND
         ' ComponentRecordGUID = the record being attached. Orders in any other status do not count
         ' as conflicts.
-        sg.AddItemToSearch(New Search.Item(RelatedTandO.Fn(Schema.View.RelatedOrdersAndTroubles.Fields.ComponentRecordGUID), "=", item.RecordGuid, DbType.Guid))
+        sg.AddItemToSearch(New Search.Item(RelatedTandO.Fn(Schema.View.RelatedOrdersAndTroubles.Fields.RecordGUID), "=", item.RecordGuid, DbType.Guid))
 
         m.HashTable.Add("SearchController_SearchGroup", sg)
         Try
-            Me.WinController.TransferControl(m)
+            WinController.TransferControl(m)
         Catch ex As Exception
             ' Transfer failures are rethrown with context. SelectRow catches them and shows the
             ' error form.
@@ -365,7 +365,7 @@ Public Class frm_ComponentSearch
         ' ConfiguredSetDeviceGUID column. In every other case AltGuid stays Guid.Empty and is left
         ' out of the request.
         If componentName = "SetDevices" And m_SelectedSearchDevicesDetails Then
-            Const VIEW_DirectoryListing_FIELD_ConfiguredSetDeviceGUID As Schema.DirectoryLineListings.Fields = Schema.DirectoryLineListings.Fields.ConfiguredSetDeviceGUID
+            Const VIEW_DirectoryListing_FIELD_ConfiguredSetDeviceGUID As Schema.DirectoryLineListings.Fields = Schema.DirectoryLineListings.Fields.Set_Main_Guid
             item.AltGuid = Utilities.GuidHelper.ObjectToGuid(e.RowManager.RelatedDataRow(VIEW_DirectoryListing_FIELD_ConfiguredSetDeviceGUID.ToString))
         End If
 
@@ -377,7 +377,7 @@ Public Class frm_ComponentSearch
         m.AssignToOrder(item)
 
         ' Answering No closes the search window. Yes keeps it open for another pick.
-        If Me.DisplayMessage.ShowMessage("You have added this component to the Order or Trouble.  Do you want to add another component?", MsgBoxStyle.YesNo, "Continue?") = MsgBoxResult.No Then
+        If DisplayMessage.ShowMessage("You have added this component to the Order or Trouble.  Do you want to add another component?", MsgBoxStyle.YesNo, "Continue?") = MsgBoxResult.No Then
             Me.Close()
         End If
 
@@ -449,7 +449,7 @@ Public Class frm_ComponentSearch
             Me.SelectRow_UpdateOrderActivity()
 
         Catch ex As Exception
-            Me.DisplayMessage.ShowErrorForm(Me, ex)
+            DisplayMessage.ShowErrorForm(Me, ex)
 
         End Try
 
@@ -828,7 +828,7 @@ Public Class frm_ComponentSearch
         m.HashTable.Add("GUID", setDeviceGUID)
 
         Try
-            Me.WinController.TransferControl(m)
+            WinController.TransferControl(m)
         Catch ex As Exception
             Throw New UniqueException("Failed to load Set: ", ex)
         End Try
@@ -841,7 +841,7 @@ Public Class frm_ComponentSearch
         ' this form ignore the return value.
         If dt.Rows.Count = 0 Then
             'not found
-            Me.DisplayMessage.ShowMessage(Me, "Unable to locate this configured set", "Error", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
+            DisplayMessage.ShowMessage(Me, "Unable to locate this configured set", "Error", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
             Return Nothing
         End If
 
@@ -1012,12 +1012,12 @@ Public Class frm_ComponentSearch
 
         ' Returns the result of the delete transfer, which tells the calling edit form whether the
         ' delete went through.
-        Return Me.WinController.TransferControl(m, Me, True)
+        Return WinController.TransferControl(m, Me, True)
     End Function
     Private Overloads Function GetSwitchType(ByVal switchGuid As Guid) As Unique.DTO.Table.Switch.SwitchType
         Dim m As New ModelState("Switch.LIST.GetMySwitchType")
         m.HashTable.Add("GUID", switchGuid)
-        Me.WinController.TransferControl(m)
+        WinController.TransferControl(m)
         ' CByte of a missing "SwitchType" entry (Nothing) is 0 in VB, so an absent result quietly
         ' becomes the enum member with value 0.
         Return CByte(m.HashTable("SwitchType"))

@@ -315,6 +315,11 @@ Public Class DBField
             Values = AllFieldsPresent
             ' The name a schema class gives AllFieldsRequired.
             RequireField = AllFieldsRequired
+            ' The names 018's DropDownList tests the filter type by: optional and required AND filters
+            ' (all fields present / all fields required) and the required OR filter (either-or fields required).
+            FilterOptional_AND = AllFieldsPresent
+            FilterRequired_AND = AllFieldsRequired
+            FilterRequired_OR = EitherOrFieldsRequired
         End Enum
 
         Public Sub New(ByVal ParamArray parentFields() As String)

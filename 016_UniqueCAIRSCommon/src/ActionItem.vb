@@ -14,6 +14,20 @@ Public Class ActionItem
     ''' <summary>The button's picture as the WPF action list binds it (an ImageSource), made once from the small image.</summary>
     Public Property BindingImage As Object
 
+    Public Sub New()
+    End Sub
+
+    ''' <summary>A visible action with its key, state, caption and picture (SmallImage; no image index).</summary>
+    Public Sub New(ByVal actionKey As String, ByVal enabled As Boolean, ByVal text As String, ByVal smallImage As Object)
+        Me.ActionKey = actionKey
+        Me.Enabled = enabled
+        Me.Visible = True
+        Me.Text = text
+        Me.SmallImage = smallImage
+        Me.ImageIndexSmall = -1
+        Me.ImageIndexLarge = -1
+    End Sub
+
     ''' <summary>
     ''' The caption a user reads for an action key: its root (the action class) as words, then each
     ''' further part, so "ControlNumbersAssigned.DELETE" gives "Control Numbers Assigned - Delete".

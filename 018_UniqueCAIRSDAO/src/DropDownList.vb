@@ -409,17 +409,17 @@ Public Class DropDownList
             ' under the same key, then the basic dropdown's "DataSet" key.
             Dim c = TryCast(ModelDropdown.HashTable("DropDownSet"), DataTable)
             If c IsNot Nothing Then
-                FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(c)
+                Common.Helpers.DAOCore.FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(c)
                 Exit Sub
             Else
                 Dim d = TryCast(ModelDropdown.HashTable("DropDownSet"), DataSet)
                 If d IsNot Nothing Then
-                    FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(d)
+                    Common.Helpers.DAOCore.FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(d)
                     Exit Sub
                 Else
                     d = TryCast(ModelDropdown.HashTable("DataSet"), DataSet)
                     If d IsNot Nothing Then
-                        FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(d)
+                        Common.Helpers.DAOCore.FieldCustomization.LoadCustomNamesForDropdowns.DoLookup(d)
                         Exit Sub
                     End If
                 End If

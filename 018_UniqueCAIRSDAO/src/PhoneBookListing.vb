@@ -162,8 +162,8 @@ Public Class PhoneBookListing
             Select Case fieldName
                 ' This case is empty so that the criteria's name is ignored. Without it the column
                 ' would fall to Case Else and become a filter or throw.
-                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.CriteriaName, False)
-                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Description, False)
+                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Frequent_Search_Tag, False)
+                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Search_All, False)
                     ' Description is not a field filter. It becomes the free-text search text
                     ' stored after the loop.
                     textValue = StringManip.ObjectToString(value)
@@ -173,7 +173,7 @@ Public Class PhoneBookListing
                     SearchByCriteria_SiteGuid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SiteName, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SiteGUID, False)
                     SearchByCriteria_Guid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SiteGuidNullable, False), value)
-                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SectionLegacyLocation, False)
+                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Phone_Book_Section_Text, False)
                     'For contains section, tokenization is not required. Cause it is not at begining and at anywhere the value can exists
                     SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SectionLegacyLocation, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.OrganizationGuid, False)
@@ -182,7 +182,7 @@ Public Class PhoneBookListing
                     SearchByCriteria_OrganizationGuid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.OrganizationDescription, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Organization_Text, False)
                     SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.OrganizationDescription, False), value)
-                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Number, False)
+                Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Telephone_Number, False)
                     SearchByCriteria_TextStartsWith(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Number, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SignificantNumber, False)
                     SearchByCriteria_Guid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SignificantNumber, False), value)

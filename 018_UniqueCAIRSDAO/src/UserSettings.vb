@@ -19,7 +19,7 @@ Public Class UserSettings
     End Sub
     Private Shared Function Settings() As DAOBaseHelper
         Dim settingsTmp As New DAOBaseHelper(New Common.Actions.UserSettings, "User Settings")
-        settingsTmp.PrimarySortField = Common.Schema.UserSettings.Fields.Value.ToString
+        settingsTmp.PrimarySortField = Common.Schema.UserSettings.Fields.Setting_Value.ToString
         settingsTmp.SourceSchema = New Common.Schema.UserSettings
         settingsTmp.Displays.InsertUpdate = "UserSettings.InsertUpdate"
         settingsTmp.Displays.List = "UserSettings.List"
@@ -46,11 +46,11 @@ Public Class UserSettings
     End Sub
     Private Sub UpdateSingleDTO(ByVal p_modelState As Unique.Utilities.ModelState)
         ' Updates are always applied to the signed-in user's settings.
-        User.UserSettingsUpdateManager.UpdateFromModel(p_modelState, m_UserPrivs.UserGUID)
+        Framework.User.UserSettingsUpdateManager.UpdateFromModel(p_modelState, m_UserPrivs.UserGUID)
     End Sub
     Private Sub ListAllModel(ByVal p_modelState As Unique.Utilities.ModelState)
         Dim userGuid As Guid = m_UserPrivs.UserGUID
-        Dim allSettings As User.UserSettingsModel = User.UserSettingsLoader.LoadAll(userGuid)
+        Dim allSettings As Framework.User.UserSettingsModel = Framework.User.UserSettingsLoader.LoadAll(userGuid)
         ' Callers read the full settings model from "ReturnValue".
         p_modelState.HashTable("ReturnValue") = allSettings
     End Sub
@@ -58,7 +58,7 @@ Public Class UserSettings
         Dim userGuid As Guid = m_UserPrivs.UserGUID
         ' Loads the "Email Setting" category and copies all twelve Email, Notify and Sound
         ' values into the model state.
-        Dim emailSettings As User.UserSettingsModel = User.UserSettingsLoader.LoadCategory(userGuid, "Email Setting")
+        Dim emailSettings As Framework.User.UserSettingsModel = Framework.User.UserSettingsLoader.LoadCategory(userGuid, "Email Setting")
         emailSettings.CopyToModelState(p_modelState, "EmailOrderMe")
         emailSettings.CopyToModelState(p_modelState, "EmailOrderWC")
         emailSettings.CopyToModelState(p_modelState, "EmailTroubleMe")
@@ -78,18 +78,18 @@ Public Class UserSettings
     ''' </summary>
     Private Sub Do_UpdateSettings(ByVal p_modelState As Unique.Utilities.ModelState)
         Dim userGuid As Guid = m_UserPrivs.UserGUID
-        Dim updateManager As New User.UserSettingsUpdateManager(userGuid)
+        Dim updateManager As New Framework.User.UserSettingsUpdateManager(userGuid)
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailOrderMe")
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailOrderWC")
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailTroubleMe")
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailTroubleWC")
     End Sub
-    Private Sub DoInsertOrUpdateEmailSetting(ByVal updateManager As User.UserSettingsUpdateManager, ByVal p_modelState As Unique.Utilities.ModelState, ByVal p_settingName As String)
+    Private Sub DoInsertOrUpdateEmailSetting(ByVal updateManager As Framework.User.UserSettingsUpdateManager, ByVal p_modelState As Unique.Utilities.ModelState, ByVal p_settingName As String)
         ' The category must match the one Do_ReadSettings loads, or saved values will not be
         ' read back.
         DoInsertOrUpdate(updateManager, p_modelState, p_settingName, "Email Setting", "Settings of Emailing, Notification and Sound")
     End Sub
-    Private Sub DoInsertOrUpdate(ByVal updateManager As User.UserSettingsUpdateManager, ByVal p_modelState As Unique.Utilities.ModelState, ByVal p_settingName As String, ByVal p_category As String, ByVal p_description As String)
+    Private Sub DoInsertOrUpdate(ByVal updateManager As Framework.User.UserSettingsUpdateManager, ByVal p_modelState As Unique.Utilities.ModelState, ByVal p_settingName As String, ByVal p_category As String, ByVal p_description As String)
         updateManager.Update(p_modelState, p_settingName, p_category, p_description)
     End Sub
     ''' <summary>
@@ -104,13 +104,13 @@ Public Class UserSettings
     Private Function SelectByNameNGuid(ByVal p_UserGuid As Guid, ByVal p_UserName As String) As DataSet
         Dim builder As New DisplayBuilderHelper
         Dim schema As New Common.Schema.UserSettings
-        Dim fnValue As String = schema.fn_Value(False)
-        Dim fnUserGuid As String = schema.fn_UserGUID(False)
+        Dim fnValue As String = schema.Fn(Common.Schema.UserSettings.Fields.Setting_Value)
+        Dim fnUserGuid As String = schema.Fn(Common.Schema.UserSettings.Fields.UserGUID)
         Dim groupBy As New Search.Group
         ' The requested name is matched against the Value field, which is also the primary
         ' sort field.
-        groupBy.AddItemToSearch(New Search.Item(fnValue, comparator.equals, p_UserName, DbType.String))
-        groupBy.AddItemToSearch(New Search.Item(fnUserGuid, comparator.equals, p_UserGuid, DbType.Guid))
+        groupBy.AddItemToSearch(New Search.Item(fnValue, "=", p_UserName, DbType.String))
+        groupBy.AddItemToSearch(New Search.Item(fnUserGuid, "=", p_UserGuid, DbType.Guid))
         ' Both conditions sit in one group and use the InsertUpdate display, filtered by the
         ' caller's privileges.
         Dim ds As DataSet = builder.BuildDisplayDataByUserPrivileges(m_settings.Displays.InsertUpdate, m_UserPrivs, groupBy, DoList_OrderByClause)

@@ -19,6 +19,10 @@ Partial Public Class AddModifyDisplayControl
             ColumnName = p_columnKey
         End Sub
         Public ReadOnly Property ColumnName As String
+        ''' <summary>A handler that loads the list itself puts its table here under "DropDownSet".</summary>
+        Public ReadOnly Property DropdownLoadModelState As New Unique.Utilities.ModelState("DropDownSet")
+        ''' <summary>True when a handler supplied the list in DropdownLoadModelState.</summary>
+        Public Property Handled As Boolean
     End Class
 
     Public Class AfterDropdownLoadedEventArgs
@@ -265,6 +269,37 @@ Partial Public Class AddModifyDisplayControl
     ''' <summary>No wait indicator is shown while loading.</summary>
     Public Property SkipLoadIndicator As Boolean
 
+    ''' <summary>Disposing the control leaves its ModelState alone (the caller shares it); else the control disposes it.</summary>
+    Public Property ProtectModelStateFromDispose As Boolean
+
+    ''' <summary>True while ValidateAMCData checks the record (changes made then are not user edits).</summary>
+    Public ReadOnly Property IsValidating As Boolean
+        Get
+            Return m_isValidating
+        End Get
+    End Property
+    Private m_isValidating As Boolean
+
+    ''' <summary>Shows the loading state: the wait cursor and the waiting circles in the control.</summary>
+    Public Sub TurnOnWait()
+        Me.UseWaitCursor = True
+        RotatingCircleManager.TurnOnWaitingCircles(Me.Controls)
+    End Sub
+
+    ''' <summary>Ends the loading state: the wait cursor and any waiting circle in the control go away.</summary>
+    Public Sub TurnOffWait()
+        Me.UseWaitCursor = False
+        RotatingCircleManager.TurnOffWaitingCircles(Me.Controls)
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso Not ProtectModelStateFromDispose AndAlso m_modelState IsNot Nothing Then
+            m_modelState.Dispose()
+            m_modelState = Nothing
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     ''' <summary>The work order the record is edited for (Guid.Empty: none).</summary>
     Public Property WorkOrderGUID As Guid
 
@@ -474,7 +509,12 @@ Partial Public Class AddModifyDisplayControl
 
     ''' <summary>Checks the record before a save: the required fields must have values. showErrors tells the user which are missing, after errorMessage when the caller gives one.</summary>
     Public Function ValidateAMCData(Optional ByVal showErrors As Boolean = True, Optional ByVal errorMessage As String = Nothing) As Boolean
-        m_grid.UpdateData()
+        m_isValidating = True
+        Try
+            m_grid.UpdateData()
+        Finally
+            m_isValidating = False
+        End Try
         Dim missing As List(Of String) = MissingRequiredFields()
         If missing.Count = 0 Then Return True
         If showErrors Then DisplayMessage.ShowMessage(If(String.IsNullOrEmpty(errorMessage), "", errorMessage & vbCrLf & vbCrLf) & "The following fields require a value: " & String.Join(", ", missing), MsgBoxStyle.Exclamation, "Cannot save")
@@ -533,7 +573,10 @@ Partial Public Class AddModifyDisplayControl
         RaiseEvent BeforeDropdownLoaded(Me, before)
         If before.Cancel Then Exit Sub
         Dim values As ValueList = TryCast(cell.Column.ValueList, ValueList)
-        If values Is Nothing OrElse forceReload Then
+        If before.Handled Then
+            values = Displays.BuildDropdownFromDataTable(TryCast(before.DropdownLoadModelState.HashTable("DropDownSet"), DataTable))
+            cell.Column.ValueList = values
+        ElseIf values Is Nothing OrElse forceReload Then
             Dim tableName As String = Displays.DropDownTableName(fieldName)
             values = Displays.BuildDropdownFromDataTable(If(m_displayData IsNot Nothing AndAlso m_displayData.Tables.Contains(tableName), m_displayData.Tables(tableName), Nothing))
             cell.Column.ValueList = values

@@ -107,6 +107,20 @@ Public Class CAIRSActionBaseMenu
         DisplayMessage.ShowMessage("Process completed successfully.", MsgBoxStyle.Information, Nothing)
     End Sub
 
+    ''' <summary>
+    ''' End handler for an action run as an async command: it detaches itself, then shows the
+    ''' command's error, or its result as DoAction_ManageCustomActionKey_ActionSuccessful does.
+    ''' </summary>
+    Protected Sub DoAction_ActionFinished(ByVal sender As Object, ByVal e As Unique.CoreBase.Root.Events.TransferEventArgs)
+        RemoveHandler e.TransferCommand.AsyncCommandEnded, AddressOf DoAction_ActionFinished
+        Dim modelAction As Unique.Utilities.ModelState = e.TransferCommand.ModelState
+        If modelAction.Exception IsNot Nothing Then
+            DisplayMessage.ShowErrorForm(Me, modelAction.Exception)
+        Else
+            DoAction_ManageCustomActionKey_ActionSuccessful(modelAction)
+        End If
+    End Sub
+
     ''' <summary>The window that lists the rows an action returned.</summary>
     Protected Overridable Function DoAction__ActionSuccessful_ShowDatasetResults_CreateListForm(ByVal modelAction As Unique.Utilities.ModelState) As FrmGenericListMain
         Dim helper As ActionHelper = m_actions.FirstOrDefault(Function(h) h.ActionItem.Key = modelAction.ActionKey)

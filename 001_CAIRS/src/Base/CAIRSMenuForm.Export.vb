@@ -9,6 +9,14 @@ Partial Public Class CAIRSMenuForm
             DisplayMessage.ShowMessage("The current form does not support exporting.", MsgBoxStyle.Information)
             Exit Sub
         End If
+        ExportForm_DoExport(whichFormat, exportOption)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the export; by default the form's grid (GetUltraGrid) under the form's caption. A form
+    ''' with more to export (headings, summaries) overrides it. rowCount is passed on for forms that use it.
+    ''' </summary>
+    Protected Overridable Sub ExportForm_DoExport(ByVal whichFormat As ExportFormat, ByVal exportOption As Unique.CAIRS.Common.ExportBase.UniqueExportBase.ExportOption, Optional ByVal rowCount As Integer = 0)
         Dim grid As UltraGrid = GetUltraGrid()
         If grid Is Nothing Then Exit Sub
         Using manager As New ControlUtilities.Export.ExportManager(Me.Text, exportOption)

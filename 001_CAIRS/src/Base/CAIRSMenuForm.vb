@@ -242,6 +242,18 @@ Partial Public Class CAIRSMenuForm
     End Sub
     Private m_listingActions As Boolean
 
+    ''' <summary>Adds a ready-made action (its own caption, state and picture) as SetAction(key, ...) does.</summary>
+    Protected Sub SetAction(ByVal item As ActionItem)
+        If item Is Nothing OrElse String.IsNullOrEmpty(item.ActionKey) Then Exit Sub
+        If Not Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.ActionAllowed(item.ActionKey) Then Exit Sub
+        If String.IsNullOrEmpty(item.Text) Then item.Text = ActionItem.DeriveActionCaption(item.ActionKey)
+
+        m_menuActions(item.ActionKey) = item
+        If m_isSetUp AndAlso Not m_listingActions AndAlso NavControl IsNot Nothing Then
+            NavControl.SetActionsGroupNavBar(Me, m_menuActions, New List(Of String) From {item.ActionKey}, False)
+        End If
+    End Sub
+
     ''' <summary>Enables or disables an action set with SetAction.</summary>
     Protected Sub SetActionEnabled(ByVal actionKey As String, ByVal enabled As Boolean)
         Dim item As ActionItem = Nothing

@@ -73,6 +73,12 @@ Public Class CAIRSMenuTreeForm
         End Get
     End Property
 
+    ''' <summary>
+    ''' Set by a host that shows the menu without its advanced (delete) actions; the row-selection
+    ''' handlers then offer no delete.
+    ''' </summary>
+    Public Property HideAdvancedOptions As Boolean
+
     Public Overrides ReadOnly Property IncludeBasicView As Boolean
         Get
             Return False

@@ -37,6 +37,30 @@ Partial Public Class FrmGenericEditMain
         panel.ToolTipText = caption
     End Sub
 
+    ''' <summary>
+    ''' Shows the value of column <paramref name="field"/> of <paramref name="row"/> in the panel keyed
+    ''' by the column name, between <paramref name="prefix"/> and <paramref name="suffix"/> (either may
+    ''' be Nothing). With <paramref name="hideWhenEmpty"/> a missing, null or blank value removes the
+    ''' panel instead.
+    ''' </summary>
+    Public Sub StatusUpdateKey(ByVal field As String, ByVal row As DataRow, ByVal caption As String, ByVal hideWhenEmpty As Boolean,
+                               ByVal prefix As String, ByVal suffix As String)
+        Dim value As String = String.Empty
+        If row IsNot Nothing AndAlso row.Table.Columns.Contains(field) AndAlso Not row.IsNull(field) Then
+            value = row.Item(field).ToString
+        End If
+        If hideWhenEmpty AndAlso value.Trim.Length = 0 Then
+            StatusRemoveKey(field)
+            Return
+        End If
+        StatusUpdateKey(field, prefix & value & suffix, caption)
+    End Sub
+
+    ''' <summary>Shows <paramref name="text"/> as the status bar's own text, beside its panels.</summary>
+    Public Sub StatusUpdateText(ByVal text As String)
+        StatusBar.Text = text
+    End Sub
+
     ''' <summary>Removes the panel of <paramref name="key"/>; a key without a panel is ignored.</summary>
     Public Sub StatusRemoveKey(ByVal key As String)
         If m_statusBar Is Nothing Then Return

@@ -167,12 +167,16 @@ Partial Public Class FrmGenericEditMain
         End Get
     End Property
 
-    ''' <summary>True when the record is edited for a work order (WorkOrderGUID or WorkOrderInfo set).</summary>
-    Public ReadOnly Property WorkOrderAttached As Boolean
+    ''' <summary>True when the record is edited for a work order (WorkOrderGUID or WorkOrderInfo set, or a caller set it).</summary>
+    Public Property WorkOrderAttached As Boolean
         Get
-            Return WorkOrderGUID <> Guid.Empty OrElse WorkOrderInfo IsNot Nothing
+            Return m_workOrderAttached OrElse WorkOrderGUID <> Guid.Empty OrElse WorkOrderInfo IsNot Nothing
         End Get
+        Set(ByVal value As Boolean)
+            m_workOrderAttached = value
+        End Set
     End Property
+    Private m_workOrderAttached As Boolean
 
     ''' <summary>True when a tab's form (a list of related records) has changes not yet saved.</summary>
     Protected Function StandardDataFormHasChanges(ByVal frm As IStandardDataForm) As Boolean
@@ -909,5 +913,16 @@ Partial Public Class FrmGenericEditMain
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' Adds the actions of the billable items (assigned items, their accounting entries and their
+    ''' one-time and recurring charges) that a billable record's form opens.
+    ''' </summary>
+    Public Shared Sub RelatedBillableItemActionsAdd(ByVal actionGroup As Unique.CAIRS.Common.Actions.ActionSecurityGroup)
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BilledAssignment, "Billable Items")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BilledAssignmentAccount, "Accounting Entries")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BilledAssignmentItemOneTime, "One-time Charges")
+        actionGroup.AddActionClass(New Unique.CAIRS.Common.Actions.BilledAssignmentItemRecurring, "Recurring Charges")
+    End Sub
 
 End Class

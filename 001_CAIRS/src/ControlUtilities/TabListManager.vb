@@ -378,7 +378,7 @@ Public Class TabListManager
             If GridControl1.uGrid.Selected.Rows.Count = 0 Then
                 DisplayMessage.ShowMessage("Please select a record to edit from the list.", MsgBoxStyle.Information, Nothing)
             ElseIf GridControl1.uGrid.Selected.Rows.Count = 1 AndAlso GridControl1.uGrid.Selected.Rows(0).IsDataRow Then
-                EditRecord(GridControl1.uGrid.Selected.Rows(0).Cells(CAIRS.DAO.CairsTableColumn.GUID.ToString).Value)
+                EditRecord(GridControl1.uGrid.Selected.Rows(0).Cells(Unique.CoreBase.DataModelKey.Record.GUID.ToString).Value)
             Else
                 DisplayMessage.ShowMessage("Please select a single record to edit from the list.", MsgBoxStyle.Information, Nothing)
             End If
@@ -391,7 +391,7 @@ Public Class TabListManager
                 Dim newGuid As Guid
                 If Not m_childManager Is Nothing OrElse Not amcPreview Is Nothing Then
                     Dim selectedRow As Infragistics.Win.UltraWinGrid.UltraGridRow = e.NewSelections.Rows(0)
-                    newGuid = selectedRow.Cells(CAIRS.DAO.CairsTableColumn.GUID.ToString).Value
+                    newGuid = selectedRow.Cells(Unique.CoreBase.DataModelKey.Record.GUID.ToString).Value
                 End If
                 If Not m_childManager Is Nothing Then
                     If Not m_childManager.UseSameSearchGuidAsParent Then
@@ -414,7 +414,7 @@ Public Class TabListManager
                     For Each c As System.Data.DataColumn In model.Columns
                         c.ReadOnly = True
                     Next
-                    Dim selectedRows As System.Data.DataRow() = DataSetForList.Tables(0).Select(Unique.Utilities.ADOMod.SQLExpr(CAIRS.DAO.CairsTableColumn.GUID, newGuid.ToString, True, "=", False, "", True))
+                    Dim selectedRows As System.Data.DataRow() = DataSetForList.Tables(0).Select(Unique.Utilities.ADOMod.SQLExpr(Unique.CoreBase.DataModelKey.Record.GUID, newGuid.ToString, True, "=", False, "", True))
                     For Each r As System.Data.DataRow In selectedRows
                         model.ImportRow(r)
                     Next
@@ -467,7 +467,7 @@ Public Class TabListManager
                 If recordGuid = Guid.Empty Then
                     Return editForm.ShowAddNewForm(m_searchGuid, String.Empty)
                 Else
-                    parentGuid = Unique.Utilities.ADOMod.ExecuteScalarOnDataTable(Me.GridControl1.GridDataset.Tables(0), Unique.Utilities.ADOMod.SQLExpr(CAIRS.DAO.CairsTableColumn.GUID, recordGuid.ToString, True, "=", False, "", True), m_fieldNameProvidingParent, False)
+                    parentGuid = Unique.Utilities.ADOMod.ExecuteScalarOnDataTable(Me.GridControl1.GridDataset.Tables(0), Unique.Utilities.ADOMod.SQLExpr(Unique.CoreBase.DataModelKey.Record.GUID, recordGuid.ToString, True, "=", False, "", True), m_fieldNameProvidingParent, False)
                 End If
             End If
             Return editForm.ShowForm(recordGuid, parentGuid, m_settings.ParentFieldName, False)
@@ -493,7 +493,7 @@ Public Class TabListManager
             ' This reads the list as loaded by LoadList. It needs a GUID that is present in the
             ' loaded table.
             Dim dt As System.Data.DataTable = Me.DataSetForList.Tables(0)
-            Dim drFound As System.Data.DataRow() = dt.Select(Unique.Utilities.ADOMod.SQLExpr(CAIRS.DAO.CairsTableColumn.GUID, recordGuid.ToString, True, "=", False, "", True))
+            Dim drFound As System.Data.DataRow() = dt.Select(Unique.Utilities.ADOMod.SQLExpr(Unique.CoreBase.DataModelKey.Record.GUID, recordGuid.ToString, True, "=", False, "", True))
             Return drFound(0).RowState = System.Data.DataRowState.Added
         End Get
     End Property
@@ -561,7 +561,7 @@ Public Class TabListManager
     End Function
 
     Public Function SelectedGuidInRow(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow) As Guid
-        Return CType(row.Cells(CAIRS.DAO.CairsTableColumn.GUID.ToString).Value, Guid)
+        Return CType(row.Cells(Unique.CoreBase.DataModelKey.Record.GUID.ToString).Value, Guid)
     End Function
 
     Friend ReadOnly Property ValueInModelState(ByVal stateKey As String) As Object

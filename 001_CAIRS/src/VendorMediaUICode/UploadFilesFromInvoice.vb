@@ -45,7 +45,7 @@ Public Class UploadFilesFromInvoice
         ' This query is deferred. The worker enumerates it again, so the Status filter is applied
         ' a second time when the worker runs.
         Dim lstFilesNotProcessed = From file As Unique.DTO.Table.VendorInvoiceImportFile.DTOBasic In lstVendorInvoiceImportFiles _
-        Where file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.NotStarted _
+        Where file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.Not_Started _
        Select file
 
         If lstFilesNotProcessed.Count = 0 Then
@@ -64,7 +64,7 @@ Public Class UploadFilesFromInvoice
         If lstFilesNotProcessed(0).LocalFilePath.ToString = "From Database" Then
             Try 'if manage import is clicked, import the first file from database
                 lstFilesNotProcessed(0).VendorMediaImportTemplateGUID = Nothing
-                FileUpdate.DoUpdateWithNewStatus(lstFilesNotProcessed(0), Unique.DTO.Table.VendorInvoiceImportFile.Status.Fill_Done)
+                FileUpdate.DoUpdateWithNewStatus(lstFilesNotProcessed(0), Unique.DTO.Table.VendorInvoiceImportFile.Status.Ready_For_CES_Process)
             Catch ex As Exception
                 DisplayMessage.ShowErrorForm(Nothing, ex, ExceptionMessageBoxSymbol.Error, "")
             Finally
@@ -144,7 +144,7 @@ Public Class UploadFilesFromInvoice
         file.RecordUploadCount = 0
         file.ImportDate = Date.Now
 
-        FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Fill_Processing)
+        FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Loading_Template)
 
         Dim objArgs As New ProcessFileArgs
         objArgs.File = file
@@ -154,7 +154,7 @@ Public Class UploadFilesFromInvoice
         FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Uploading)
 
         If ProcessSingleFile_UploadRawRows(objArgs, worker, progressLabel) = True Then
-            FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Fill_Done)
+            FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Ready_For_CES_Process)
         Else
             ' A cancelled file goes back to Not_Started so it can be uploaded again.
             FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Not_Started)
@@ -184,7 +184,7 @@ Public Class UploadFilesFromInvoice
     Private Function ProcessSingleFile_UploadRawRows(ByVal objArgs As ProcessFileArgs, _
                         ByVal worker As BackgroundWorker, ByVal progressLabel As String) As Boolean
         If objArgs.Template.MediaType = _
-            Unique.DTO.Table.VendorMediaImportTemplate.medaType.Unique_Excel_Format Then
+            Unique.DTO.Table.VendorMediaImportTemplate.MediaType.XLSX Then
             Return ProcessSingleFile_UploadRawRows_XLSX(objArgs, worker, progressLabel)
         Else
             Return ProcessSingleFile_UploadRawRows_Other(objArgs, worker, progressLabel)
@@ -350,7 +350,7 @@ Public Class UploadFilesFromInvoice
     Private Sub CheckForCallRecordTemplateAsync()
         If Not HsTemplateGuid.Any Then Exit Sub
         Dim ms As New ModelState("VendorMediaImportTemplate.LIST")
-        Dim sgMain As New Group(SearchOperator.None)
+        Dim sgMain As New Group(SearchOperator.And)
         Dim sgTemplates As New Group(SearchOperator.Or)
         For Each templateGuid As Guid In HsTemplateGuid
             sgTemplates.AddItemToSearch(New Item("GUID", "=", templateGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
@@ -358,7 +358,7 @@ Public Class UploadFilesFromInvoice
         sgMain.AddGroupToSearch(sgTemplates)
         ' Matches any collected template whose RecordTypePosition is 0. The GUIDs are ORed
         ' together and then ANDed with this item.
-        sgMain.AddItemToSearch(New Item(Schema.VendorMediaImportTemplate.Fields.RecordTypePosition.ToString, "=", CByte(0), DbType.Byte, "", SimpleSqlFunctionType.None))
+        sgMain.AddItemToSearch(New Item(Schema.VendorMediaImportTemplate.Fields.Import_Type.ToString, "=", CByte(0), DbType.Byte, "", SimpleSqlFunctionType.None))
         ms.HashTable("SearchController_SearchGroup") = sgMain
         TransferControlAsync(ms, AddressOf CheckForCallRecordTemplateAsyncCompleted)
     End Sub
@@ -401,8 +401,8 @@ Public Class UploadFilesFromInvoice
         Dim transferManager As New ImportFileTransferManager
         Dim lstVendorInvoiceImportFiles As List(Of Unique.DTO.Table.VendorInvoiceImportFile.DTOBasic) = transferManager.TransferFilesTableToDTOList(dtFiles)
         Dim lstNotStarted As List(Of Unique.DTO.Table.VendorInvoiceImportFile.DTOBasic) = (From file As Unique.DTO.Table.VendorInvoiceImportFile.DTOBasic In lstVendorInvoiceImportFiles _
-            Where file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.NotStarted OrElse _
-            file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.OnHold _
+            Where file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.Not_Started OrElse _
+            file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.Upload_Paused _
            Select file).Distinct.ToList
 
         If lstNotStarted.Count = 0 Then
@@ -414,7 +414,7 @@ Public Class UploadFilesFromInvoice
         If lstNotStarted(0).LocalFilePath.ToString = "From Database" Then
             'if manage import is clicked, import the first file from database
             lstNotStarted(0).VendorMediaImportTemplateGUID = Nothing
-            FileUpdate.DoUpdateWithNewStatus(lstNotStarted(0), Unique.DTO.Table.VendorInvoiceImportFile.Status.Fill_Done)
+            FileUpdate.DoUpdateWithNewStatus(lstNotStarted(0), Unique.DTO.Table.VendorInvoiceImportFile.Status.Ready_For_CES_Process)
             RaiseEvent UploadFilesCompleted(Me, EventArgs.Empty)
             Dim monitor As New SingleServiceMonitor
             monitor.StartAndMonitorCESProcess("VendorInvoiceImportFile.UPDATE.ManageImportCESProcess", "Import Vendor Media Files")
@@ -438,7 +438,7 @@ Public Class UploadFilesFromInvoice
             processFile = New FilesToProcess
             ' On-hold files are not uploaded here. Only the invoice of the last on-hold file is
             ' kept for unpausing.
-            If file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.OnHold Then
+            If file.Status = Unique.DTO.Table.VendorInvoiceImportFile.Status.Upload_Paused Then
                 paused = True
                 invoiceGuid = file.VendorInvoiceGUID
             Else
@@ -482,7 +482,7 @@ Public Class UploadFilesFromInvoice
         Next
 
         If paused Then
-            FileUpdate.DoUpdateInProcessing(invoiceGuid, Unique.DTO.Table.VendorInvoiceImportFile.Status.NotStarted)
+            FileUpdate.DoUpdateInProcessing(invoiceGuid, Unique.DTO.Table.VendorInvoiceImportFile.Status.Not_Started)
             CoreClientUploadManager.UpdateJSONUnpause(invoiceGuid)
         End If
 
@@ -510,7 +510,7 @@ Public Class UploadFilesFromInvoice
                 ' "Exit Upload", or any other answer from the dialog, puts the file back to
                 ' NotStarted.
                 Case Else
-                    FileUpdate.DoUpdateWithNewStatus(file.FileInfo, Unique.DTO.Table.VendorInvoiceImportFile.Status.NotStarted)
+                    FileUpdate.DoUpdateWithNewStatus(file.FileInfo, Unique.DTO.Table.VendorInvoiceImportFile.Status.Not_Started)
                     abandoned = True
             End Select
         Next
@@ -538,7 +538,7 @@ Public Class UploadFilesFromInvoice
             ms.HashTable("Data") = fileInfo
             TransferControlAsync(ms, cbAsyncCompleted)
         Else
-            FileUpdate.DoUpdateWithNewStatus(fileInfo, Unique.DTO.Table.VendorInvoiceImportFile.Status.Fill_Done)
+            FileUpdate.DoUpdateWithNewStatus(fileInfo, Unique.DTO.Table.VendorInvoiceImportFile.Status.Ready_For_CES_Process)
         End If
     End Sub
 
@@ -560,7 +560,7 @@ Public Class UploadFilesFromInvoice
     Private Sub UploadRawFilesFromInvoice_ProcessFile(ByVal file As Unique.DTO.Table.VendorInvoiceImportFile.DTOBasic)
         file.RecordUploadCount = 0
         file.ImportDate = Date.Now
-        FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Fill_Processing)
+        FileUpdate.DoUpdateWithNewStatus(file, Unique.DTO.Table.VendorInvoiceImportFile.Status.Loading_Template)
         Dim objArgs As New ProcessFileArgs
         objArgs.File = file
 

@@ -186,4 +186,37 @@ Namespace Exceptions
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Raised when a switch cannot be reached or refuses the login a request carried. The client
+    ''' asks the user for a login and sends the request again when a failed request's exception is
+    ''' (or wraps) one of these.
+    ''' </summary>
+    <Serializable()>
+    Public Class SwitchConnectionException
+        Inherits WelbeNexException
+
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
+
+        Public Sub New(ByVal message As String, ByVal innerException As Exception)
+            MyBase.New(message, innerException)
+        End Sub
+
+        Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+        End Sub
+
+        ''' <summary>
+        ''' True when the exception or one of its inner exceptions is a SwitchConnectionException.
+        ''' </summary>
+        Public Shared Function ContainsMatchingType(ByVal ex As Exception) As Boolean
+            While ex IsNot Nothing
+                If TypeOf ex Is SwitchConnectionException Then Return True
+                ex = ex.InnerException
+            End While
+            Return False
+        End Function
+    End Class
+
 End Namespace

@@ -32,6 +32,7 @@ Namespace Schema
                 Billed_Recurring_Charge
                 Fiscal_Year
                 WorkOrderGUID
+                End_User_Individual_Name
             End Enum
         End Class
     End Class

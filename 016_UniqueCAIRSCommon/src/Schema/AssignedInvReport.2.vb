@@ -61,6 +61,7 @@ Partial Public Class View
 			dbFields.Add(New DBField(schViewInvReportEquipmentServiceBilled.ViewName, schViewInvReportEquipmentServiceBilled.Fn(Schema.View.AssignedInvReportEquipmentServiceBilled.Fields.Fiscal_Year), View.AssignedInvReport.Fields.Fiscal_Year.ToString, GetType(String)))
 
 			dbFields.Add(New DBField(schViewInvReportWorkOrders.ViewName, schViewInvReportWorkOrders.Fn(Schema.View.AssignedInvReportWorkOrders.Fields.WorkOrderGUID), View.AssignedInvReport.Fields.WorkOrderGUID.ToString, GetType(Guid)))
+			dbFields.Add(New DBField(schViewInvReportEquipmentServiceItem.ViewName, schViewInvReportEquipmentServiceItem.Fn(Schema.View.AssignedInvReportEquipmentServiceItem.Fields.End_User_Individual_Name), View.AssignedInvReport.Fields.End_User_Individual_Name.ToString, GetType(String)))
 
 			Return dbFields
 		End Function

@@ -26,6 +26,7 @@ Namespace Schema
                 One_Time_Cost
                 Recurring_Cost
                 Item_Type
+                End_User_Individual_Name
             End Enum
         End Class
     End Class

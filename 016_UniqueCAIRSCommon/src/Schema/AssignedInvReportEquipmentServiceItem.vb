@@ -56,6 +56,7 @@ Partial Public Class View
 			dbFields.Add(schEquipmentServiceAssignedItem(EquipmentServiceAssignedItem.Fields.Install_Date), View.AssignedInvReportEquipmentServiceItem.Fields.Install_Date.ToString)
 			dbFields.Add(schEquipmentServiceAssignedItem(EquipmentServiceAssignedItem.Fields.Delete_Date), View.AssignedInvReportEquipmentServiceItem.Fields.Delete_Date.ToString)
 			dbFields.Add(schEquipmentServiceAssignedItem(EquipmentServiceAssignedItem.Fields.TechnicianGUID), View.AssignedInvReportEquipmentServiceItem.Fields.TechnicianGUID.ToString)
+			dbFields.Add(schEquipmentServiceAssignedItem(EquipmentServiceAssignedItem.Fields.End_User_Individual_Name), View.AssignedInvReportEquipmentServiceItem.Fields.End_User_Individual_Name.ToString)
 			Return dbFields
 		End Function
 

@@ -45,6 +45,7 @@ Partial Public Class EquipmentServiceAssignedItem
         PackageOrder
         Priority
         ProratedCost
+        End_User_Individual_Name
     End Enum
 
 #Region "Rename Change Management"
@@ -124,6 +125,7 @@ Partial Public Class EquipmentServiceAssignedItem
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.PackageOrder.ToString, False, GetType(Integer), , , , , , "The order of the item in its package."))
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.Priority.ToString, False, GetType(Integer), , , , , , "The item's priority among the items of its assignment."))
         m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.ProratedCost.ToString, False, GetType(Decimal), , , , , , "The prorated recurring cost of the item for its partial first period."))
+        m_DbFields.Add(New Utilities.DBField(Me.TableName, EquipmentServiceAssignedItem.Fields.End_User_Individual_Name.ToString, False, GetType(System.String), 100, Utilities.DbFieldDefault.NonUserVisible_NoDefault, , , , "The name of the person who uses the item."))
         Return m_DbFields
     End Function
 

@@ -26,6 +26,8 @@ Partial Public Class OperatorDSN
         Per_Minute_Rate
         RegionGUID
         Notes
+        ' Listed by the client's DSN menu.
+        Is_IC
     End Enum
 
     Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -63,6 +65,7 @@ Partial Public Class OperatorDSN
         m_DbFields.Add(New DBField(TableName, Fields.Per_Minute_Rate.ToString, False, GetType(Decimal), p_fieldDescription:="Per-minute rate for calls originating or terminating at this location."))
         m_DbFields.Add(New DBField(TableName, Fields.RegionGUID.ToString, False, GetType(Guid), p_schemaRelationship:=OperatorRegion.GUIDRelationship, p_fieldDescription:="Reference to the location's region."))
         m_DbFields.Add(New DBField(TableName, Fields.Notes.ToString, False, GetType(String), p_fieldDescription:="Additional notes."))
+        m_DbFields.Add(New DBField(TableName, Fields.Is_IC.ToString, False, GetType(Boolean), p_fieldDescription:="Marks the listing as an IC entry, as the DSN menu lists it."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields

@@ -22,6 +22,7 @@ Namespace Schema
                 Per_Minute_Rate
                 Region
                 Notes
+                Is_IC
             End Enum
         End Class
     End Class

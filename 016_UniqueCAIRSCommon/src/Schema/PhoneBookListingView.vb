@@ -220,6 +220,7 @@ Partial Public Class View
                 rtn.Add(dsnTable(OperatorDSN.Fields.Per_Minute_Rate), Fields.Per_Minute_Rate.ToString())
                 rtn.Add(operRegionTable(OperatorRegion.Fields.Region), Fields.Region.ToString())
                 rtn.Add(dsnTable(OperatorDSN.Fields.Notes), Fields.Notes.ToString())
+                rtn.Add(dsnTable(OperatorDSN.Fields.Is_IC), Fields.Is_IC.ToString())
             End With
             Return rtn
         End Function

@@ -88,6 +88,12 @@ Namespace Schema
 			<DBFieldDefinition("Transferred from SetMain.")> Set_Misc_19
 			<DBFieldDefinition("Transferred from SetMain.")> Set_Misc_20
 			<DBFieldDefinition("None")> Frequent_Search_Tag
+			' Criteria 018's PhoneBookListing search reads and matches against the compact listing view's
+			' columns of the same names; nullable, session-8 ruling.
+			<DBFieldDefinition(GetType(Guid), "Search by the significant number of the listing.")> SignificantNumber
+			<DBFieldDefinition(GetType(Boolean), "Search listings whose telephone number is a partial number.")> IsTelephoneNumberPartialNumber
+			<DBFieldDefinition(GetType(Guid), "Search listings of this directory.")> DirectoryGuid
+			<DBFieldDefinition("Search by text in the CICS short name.")> CicsShortName
 #End Region
 
 		End Enum
@@ -203,6 +209,10 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.Set_Misc_20.ToString, GetType(String), 255, , "Transferred from SetMain."))
 
 			m_DbFields.Add(New DBField(TableName, Fields.Frequent_Search_Tag.ToString, GetType(String), , , "None"))
+			m_DbFields.Add(New DBField(TableName, Fields.SignificantNumber.ToString, GetType(Guid), , , "Search by the significant number of the listing."))
+			m_DbFields.Add(New DBField(TableName, Fields.IsTelephoneNumberPartialNumber.ToString, GetType(Boolean), , , "Search listings whose telephone number is a partial number."))
+			m_DbFields.Add(New DBField(TableName, Fields.DirectoryGuid.ToString, GetType(Guid), , , "Search listings of this directory."))
+			m_DbFields.Add(New DBField(TableName, Fields.CicsShortName.ToString, GetType(String), 255, , "Search by text in the CICS short name."))
 #End Region
 
 			Return m_DbFields

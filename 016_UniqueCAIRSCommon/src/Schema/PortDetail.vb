@@ -38,6 +38,8 @@ Partial Public Class PortDetail
         ShelfDescription
         StartTypeString
         SyncTableName
+        ' The port's availability status as a node port (the client's port display starts new rows at 0).
+        AvailInd
     End Enum
 
     Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
@@ -98,6 +100,7 @@ Partial Public Class PortDetail
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.ShelfDescription.ToString, False, GetType(String), 100, , , , , "The shelf description of the port."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.StartTypeString.ToString, False, GetType(String), 40, , , , , "The start type of the port as text."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.SyncTableName.ToString, False, GetType(String), 100, , , , , "The sync table the port row came from."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.AvailInd.ToString, False, GetType(System.Byte), 0, , , , , "The availability status of the port as a node port."))
         Return m_DbFields
     End Function
 

@@ -95,6 +95,9 @@ Namespace Schema
             AccountNumber
             ServiceAgreementGUID
             ServiceCodeGUID
+            Bolinvoice
+            BolStemSubscriber
+            Sub_delete
         End Enum
 
         Private m_DbFields As DBFieldCollection
@@ -210,6 +213,9 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Subscriber_Date_5.ToString, False, GetType(Date), , , , , , "Miscellaneous field for subscribers."))
             m_DbFields.Add(New DBField(TableName, Fields.ServiceAgreementGUID.ToString, False, GetType(Guid), , , , , , "The service agreement of the subscriber."))
             m_DbFields.Add(New DBField(TableName, Fields.ServiceCodeGUID.ToString, False, GetType(Guid), , , , , , "The service code of the subscriber."))
+            m_DbFields.Add(New DBField(TableName, Fields.Bolinvoice.ToString, False, GetType(Boolean), , , , , , "Whether the subscriber is invoiced (True when not set)."))
+            m_DbFields.Add(New DBField(TableName, Fields.BolStemSubscriber.ToString, False, GetType(Boolean), , , , , , "Whether the subscriber is a stem subscriber (False when not set)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Sub_delete.ToString, False, GetType(Boolean), , , , , , "Whether the subscriber is marked deleted."))
 
             Return m_DbFields
 
@@ -427,6 +433,7 @@ Namespace Schema
             APIBase
             DodCertificate
             Mixed
+            Windows = 3
         End Enum
 
         Public Function GetChanges() As List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges

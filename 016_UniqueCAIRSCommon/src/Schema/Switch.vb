@@ -82,6 +82,8 @@ Namespace Schema
             ModelType
             SoftwareBase_GUID
             SwitchTechnologyType
+            ' The switch's version; 018 SetTemplate loads feature key map indexes only for versions other than 1. Session-8 ruling (default 0).
+            Switch_Version
         End Enum
 
         Private Function GetFields() As DBFieldCollection
@@ -155,6 +157,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.ModelType.ToString, False, GetType(Byte), , , , , , "The model type of the switch."))
             m_DbFields.Add(New DBField(TableName, Fields.SoftwareBase_GUID.ToString, False, GetType(Guid), , , , , , "The software base of the switch."))
             m_DbFields.Add(New DBField(TableName, Fields.SwitchTechnologyType.ToString, False, GetType(Byte), , , , , , "The technology type of the switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.Switch_Version.ToString, False, GetType(Byte), , DbFieldDefault.Zero, , , , "The version of the switch."))
             Return m_DbFields
         End Function
 

@@ -275,6 +275,9 @@ Namespace Schema
                 OrgAbbreviation
                 OrgCode
                 AcctGuid
+                ' The GUIDs of the joined TCO and organisation (018 CtrlNumBillingAssociation joins the view to both by them).
+                TCOGuid
+                OrgGuid
             End Enum
 
             Private m_DbFields As Unique.Utilities.DBFieldCollection
@@ -436,6 +439,20 @@ Namespace Schema
                                  Acct.TableName,
                                  Acct.Fn(BillingAccount.Fields.GUID),
                                  View.TCOOrgAccountView.Fields.AcctGuid.ToString,
+                                 GetType(System.Guid)
+                                ))
+
+                m_DbFields.Add(New Unique.Utilities.DBField(
+                                 tco.TableName,
+                                 tco.Fn(TCOMain.Fields.GUID),
+                                 View.TCOOrgAccountView.Fields.TCOGuid.ToString,
+                                 GetType(System.Guid)
+                                ))
+
+                m_DbFields.Add(New Unique.Utilities.DBField(
+                                 org.TableName,
+                                 org.Fn(OrgData.Fields.GUID),
+                                 View.TCOOrgAccountView.Fields.OrgGuid.ToString,
                                  GetType(System.Guid)
                                 ))
 

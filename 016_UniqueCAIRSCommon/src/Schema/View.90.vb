@@ -89,6 +89,9 @@ Partial Public Class View
             lcLocalFields.Add(sub1(SubscriberMain.Fields.Subscriber_Date_3), Fields.Subscriber_Date_3.ToString)
             lcLocalFields.Add(sub1(SubscriberMain.Fields.Subscriber_Date_4), Fields.Subscriber_Date_4.ToString)
             lcLocalFields.Add(sub1(SubscriberMain.Fields.Subscriber_Date_5), Fields.Subscriber_Date_5.ToString)
+            lcLocalFields.Add(sub1(SubscriberMain.Fields.Bolinvoice), Fields.Bolinvoice.ToString)
+            lcLocalFields.Add(sub1(SubscriberMain.Fields.BolStemSubscriber), Fields.BolStemSubscriber.ToString)
+            lcLocalFields.Add(sub1(SubscriberMain.Fields.Sub_delete), Fields.Sub_delete.ToString)
 
             Return lcLocalFields
         End Function
@@ -222,6 +225,9 @@ Partial Public Class View
             Subscriber_Date_3
             Subscriber_Date_4
             Subscriber_Date_5
+            Bolinvoice
+            BolStemSubscriber
+            Sub_delete
         End Enum
 
 #End Region

@@ -25,6 +25,9 @@ Namespace Schema
                 Is_Drop_Down
                 Is_Currency
                 Custom_Field_Help
+                IsSectionHeader
+                IsComplete
+                LayerNumber
             End Enum
         End Class
     End Class

@@ -52,6 +52,9 @@ Namespace Schema
                 m_DbFields.Add(New DBField(customizationTable.TableName, customizationTable.Fn(FieldCustomization.Fields.Is_Drop_Down), WorkOrderDataField.Fields.Is_Drop_Down.ToString(), GetType(Boolean)))
                 m_DbFields.Add(New DBField(customizationTable.TableName, customizationTable.Fn(FieldCustomization.Fields.Is_Currency), WorkOrderDataField.Fields.Is_Currency.ToString(), GetType(Boolean)))
                 m_DbFields.Add(New DBField(customizationTable.TableName, customizationTable.Fn(FieldCustomization.Fields.Custom_Field_Help), WorkOrderDataField.Fields.Custom_Field_Help.ToString(), GetType(String)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.IsSectionHeader), WorkOrderDataField.Fields.IsSectionHeader.ToString(), GetType(Boolean)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.IsComplete), WorkOrderDataField.Fields.IsComplete.ToString(), GetType(Boolean)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.LayerNumber), WorkOrderDataField.Fields.LayerNumber.ToString(), GetType(Integer)))
 
                 Return m_DbFields
             End Function

@@ -36,6 +36,9 @@ Namespace Schema
       FieldGroup
       HasResolutionInfo
       Required
+      IsSectionHeader
+      IsComplete
+      LayerNumber
     End Enum
 
     Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
@@ -65,6 +68,9 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.FieldGroup.ToString, False, GetType(String), 50, , , , , "The group of the field."))
       m_DbFields.Add(New DBField(TableName, Fields.HasResolutionInfo.ToString, False, GetType(Boolean), , , , , , "Whether the field holds resolution information."))
       m_DbFields.Add(New DBField(TableName, Fields.Required.ToString, False, GetType(Boolean), , , , , , "Whether the field is required."))
+      m_DbFields.Add(New DBField(TableName, Fields.IsSectionHeader.ToString, False, GetType(Boolean), , , , , , "Whether the field is a section header of its work center's list rather than a data entry."))
+      m_DbFields.Add(New DBField(TableName, Fields.IsComplete.ToString, False, GetType(Boolean), , , , , , "Whether the field was marked complete for the Work Order."))
+      m_DbFields.Add(New DBField(TableName, Fields.LayerNumber.ToString, False, GetType(Integer), , , , , , "The nesting level of the field in its work center's list."))
 
       Return m_DbFields
 

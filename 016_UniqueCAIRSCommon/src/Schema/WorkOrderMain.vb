@@ -84,6 +84,11 @@ Namespace Schema
 			TitleCode
 			TroubleGUID
 			WorkOrderAssignedDate
+			Received_DeviceLong
+			Received_BA_No
+			ThirdPartySerialNumber
+			ThirdPartySerialNumberLong
+			UPDATEDON
 		End Enum
 
 		Private Const TblName As String = "Work_Order_Main"
@@ -211,6 +216,11 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.TitleCode.ToString, False, GetType(String), 50, , , , , "The title code of the order."))
 			m_DbFields.Add(New DBField(TableName, Fields.TroubleGUID.ToString, False, GetType(Guid), , , , , , "The trouble record of the order."))
 			m_DbFields.Add(New DBField(TableName, Fields.WorkOrderAssignedDate.ToString, False, GetType(DateTime), , , , , , "The date the order was assigned."))
+			m_DbFields.Add(New DBField(TableName, Fields.Received_DeviceLong.ToString, False, GetType(Guid), , , , , , "The device record received on the order (from the set's serial number)."))
+			m_DbFields.Add(New DBField(TableName, Fields.Received_BA_No.ToString, False, GetType(String), 50, , , , , "The BA number received on the order from the set."))
+			m_DbFields.Add(New DBField(TableName, Fields.ThirdPartySerialNumber.ToString, False, GetType(String), 50, , , , , "The third-party serial number of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.ThirdPartySerialNumberLong.ToString, False, GetType(Guid), , , , , , "The third-party device record of the order (the set's cell phone)."))
+			m_DbFields.Add(New DBField(TableName, Fields.UPDATEDON.ToString, False, GetType(DateTime), , , , , , "The date and time the order was last updated."))
 
 
 			Return m_DbFields
@@ -366,7 +376,8 @@ Namespace Schema
 		Public Enum CurrentStatus
 			Open
 			Closed
-			None
+			' No status (a new order's ribbon); 2 is the DTO's OnHold.
+			None = 17
 			' Stored in the same column as DTO.Table.WorkOrderMain.CurrentStatus, whose 0..8 are taken.
 			Invoiced = 9
 			' A work center of an order that is not the active one (the DTO's Not_Active, 6).

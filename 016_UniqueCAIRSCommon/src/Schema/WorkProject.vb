@@ -71,6 +71,7 @@ Namespace Schema
 			ProjectTCOSubscribersGUID
 			RequestorMainGUID
 			TroubleticketNumber
+			CurrentStatusGUID
 		End Enum
 		''' <summary>
 		''' Both earlier names of the number column map to General_Order_Number, listed oldest
@@ -173,6 +174,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.ProjectTCOSubscribersGUID.ToString, False, GetType(Guid), , , , , , "The TCO subscriber of the project."))
 			m_DbFields.Add(New DBField(TableName, Fields.RequestorMainGUID.ToString, False, GetType(Guid), , , , , , "The requestor of the project."))
 			m_DbFields.Add(New DBField(TableName, Fields.TroubleticketNumber.ToString, False, GetType(String), 50, , , , , "The trouble ticket number of the project."))
+			m_DbFields.Add(New DBField(TableName, Fields.CurrentStatusGUID.ToString, False, GetType(Guid), , , , , , "The current status of the project."))
 			Return m_DbFields
 		End Function
 

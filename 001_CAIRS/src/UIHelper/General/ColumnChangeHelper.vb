@@ -133,7 +133,7 @@ Namespace UIHelper.General
 			Dim ds As DataSet = m_amcDetails.DisplayData
 
 			Dim org As New WorkOrderMain
-			Dim dropdownName As String = Unique.CAIRS.Common.Display.Properties.DropDownTableName(org.Fn(WorkOrderMain.Fields.fnOrganizationGUID, False))
+			Dim dropdownName As String = Unique.CAIRS.Common.Display.Properties.DropDownTableName(org.Fn(WorkOrderMain.Fields.OrganizationGUID, False))
 			If ds.Tables.Contains(dropdownName) Then
 				ds.Tables(dropdownName).Rows.Clear()
 			End If
@@ -185,8 +185,8 @@ Namespace UIHelper.General
 		''' that field.
 		''' </summary>
 		Private Function ResolveTCOFieldName() As String
-			Dim str As String = Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.fnTechnicianClientOwned.ToString
-			Dim dt As DataTable = m_amcDetails.DisplayTableResolved
+			Dim str As String = Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.TCOGuid.ToString
+			Dim dt As DataTable = m_amcDetails.DisplayTable
 			If dt.Columns.Contains(str) Then
 				Return str
 			End If
@@ -274,7 +274,7 @@ Namespace UIHelper.General
 				'Set the organization (again)
 				Dim currentOrgGuid As Guid = GuidHelper.ObjectToGuid(Me.CurrentFieldValue(m_schAccountUser.FnOrganizationGUID))
 				If currentOrgGuid = Guid.Empty Then
-					Dim fnSubOrg As String = Unique.CAIRS.Common.Schema.View.ComponentSubscriberView.Fields.SubscriberOrgGUID.ToString
+					Dim fnSubOrg As String = Unique.CAIRS.Common.Schema.View.ComponentSubscriberView.Fields.OrganizationGUID.ToString
 					If dropdownTable.Columns.Contains(fnSubOrg) Then
 						Dim subOrgGuid As Guid = GuidHelper.ObjectToGuid(dr(fnSubOrg))
 						If subOrgGuid <> Guid.Empty Then
@@ -287,7 +287,7 @@ Namespace UIHelper.General
 				If tcoFieldName <> String.Empty Then
 					Dim curTcoGuid As Guid = Me.ResolveTCOFieldValue()
 					If curTcoGuid = Guid.Empty Then
-						Dim fnTechClientOwned As String = Unique.CAIRS.Common.Schema.View.ComponentSubscriberView.Fields.TechnicianClientOwnedGUID.ToString
+						Dim fnTechClientOwned As String = Unique.CAIRS.Common.Schema.View.ComponentSubscriberView.Fields.TCOGuid.ToString
 						If dropdownTable.Columns.Contains(fnTechClientOwned) Then
 							Dim tcoGuid As Guid = GuidHelper.ObjectToGuid(dr(fnTechClientOwned))
 							If tcoGuid <> Guid.Empty Then

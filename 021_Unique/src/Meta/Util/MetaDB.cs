@@ -47,6 +47,16 @@ namespace Unique.Meta.Util
             return LoadSingle((byte)category, metadataKey);
         }
 
+        /// <summary>
+        /// The stored DB schema definition of the key, read from its standard and custom parts (the
+        /// definition the user sees), or null when no schema of that key is stored.
+        /// </summary>
+        public static Unique.Meta.DBSchema.RootDefinition LoadDBSchema(string schemaKey)
+        {
+            MainDTOBasic row = LoadSingle(SystemMetadataCategory.DbSchema, schemaKey);
+            return row == null ? null : Unique.Meta.DBSchema.RootDefinition.DeserializeJSON(row, true);
+        }
+
         /// <summary>The stored row of the category and key, or null when there is none.</summary>
         public static MainDTOBasic LoadSingle(byte category, string metadataKey)
         {

@@ -3,6 +3,7 @@ Imports CAIRS.UIHelper.General.Dropdown
 Imports Microsoft.SqlServer.MessageBox
 Imports Unique.CAIRS.Common
 Imports Unique.CAIRS.Common.Display
+Imports Properties = Unique.CAIRS.Common.Display.Properties
 Imports Unique.CAIRS.Common.Helpers.Utility.Billing
 Imports Unique.CAIRS.Common.Schema
 Imports Unique.CAIRS.Common.Schema.Helpers
@@ -274,7 +275,7 @@ Public Class BindAccountManagement
         ' list, so the cell displays its name without another query. Rows without that column are
         ' left unchanged.
         If e.RelatedDropdownData.HasColumn(acFn) Then
-            Dim selectedText As String = StringManip.ObjectToString(e.RelatedDropdownData.GetValue(BilledAssnGeneralDrop.Fields.OrganizationName.ToString()))
+            Dim selectedText As String = StringManip.ObjectToString(e.RelatedDropdownData.GetValue(BilledAssnGeneralDrop.Fields.Organization.ToString()))
 
             Dim selectedGuid As Guid = GuidHelper.ObjectToGuid(e.RelatedDropdownData.GetValue(acFn))
             'now fill in the other dropdown
@@ -505,7 +506,7 @@ Public Class BindAccountManagement
     Private Sub UpdateDropdownWithSingleValue(targetRow As ITargetRow, fnToUpdate As String, value As Guid, text As String)
         ' Builds a fresh one-row table for the cell only; nothing is written to DsData.
         Dim schDrop As DropdownTableStandard = New DropdownTableStandard(fnToUpdate)
-        Dim dtDrop As DataTable = schDrop.GetDataTableFromSchema(False, False)
+        Dim dtDrop As DataTable = GetDataTableFromSchema(schDrop, False, False)
         schDrop.AddToTable(dtDrop, value, text)
         Dim updateVinArgs As UpdateTargetCellDropdownEventArgs = New UpdateTargetCellDropdownEventArgs(targetRow, fnToUpdate)
         updateVinArgs.DropdownData = dtDrop
@@ -749,7 +750,7 @@ Public Class BindAccountManagement
 
     Private Function LoadWorkOrderAccountMatchingChargeType() As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType?
         ' With no default from the related form, the desired type is None.
-        Dim desiredChargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType = GetDefaultChargeType().GetValueOrDefault(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.None)
+        Dim desiredChargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType = GetDefaultChargeType().GetValueOrDefault(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.All_Charges)
         'Auto fill data of Billing Account from GUID present in work order - 
         'Calling the stored Proc BilledAssignmentAccount.LIST.GetDropdown to get the Billing Account Details
         Dim allowedChargeTypes As ChargeTypeInfoClass = WorkOrderInfo.AllowedChargeTypes
@@ -767,9 +768,9 @@ Public Class BindAccountManagement
 
             Dim assnAcSchema As BilledAssnGeneralDrop = New BilledAssnGeneralDrop()
             Dim woSubscriber As Guid = WorkOrderInfo.SubscriberGUID.GetValueOrDefault()
-            drState.HashTable(assnAcSchema.Fn(BilledAssnGeneralDrop.Fields.Subscriber)) = woSubscriber
+            drState.HashTable(assnAcSchema.Fn(BilledAssnGeneralDrop.Fields.SubscriberGUID)) = woSubscriber
             Dim woSite As Guid = WorkOrderInfo.SiteGUID
-            drState.HashTable(assnAcSchema.Fn(BilledAssnGeneralDrop.Fields.Site)) = woSite
+            drState.HashTable(assnAcSchema.Fn(BilledAssnGeneralDrop.Fields.SiteGUID)) = woSite
             If Not WinController.TransferControl(drState, Nothing, True) Then
                 Return Nothing
             End If
@@ -780,9 +781,9 @@ Public Class BindAccountManagement
             Dim activeChargeRow As DataRow = ds.Tables(0).Rows(0)
             Dim tblSch As BillingAccount = New BillingAccount()
             allowedChargeTypes = New ChargeTypeInfoClass() With {
-                .OneTimeCharges = ConvHelper.TryBoolean(activeChargeRow.Item(tblSch.Fn(BillingAccount.Fields.IsOneTimeCharges)), False),
-                .RecurringCharges = ConvHelper.TryBoolean(activeChargeRow.Item(tblSch.Fn(BillingAccount.Fields.IsRecurringCharges)), False),
-                .CallCharges = ConvHelper.TryBoolean(activeChargeRow.Item(tblSch.Fn(BillingAccount.Fields.IsCallTicketCharges)), False)
+                .OneTimeCharges = ConvHelper.TryBoolean(activeChargeRow.Item(tblSch.Fn(BillingAccount.Fields.Allow_One_Time_Charges)), False),
+                .RecurringCharges = ConvHelper.TryBoolean(activeChargeRow.Item(tblSch.Fn(BillingAccount.Fields.Allow_Recurring_Charges)), False),
+                .CallCharges = ConvHelper.TryBoolean(activeChargeRow.Item(tblSch.Fn(BillingAccount.Fields.Allow_Call_Charges)), False)
             }
             WorkOrderInfo.AllowedChargeTypes = allowedChargeTypes
         End If
@@ -938,7 +939,7 @@ Public Class BindAccountManagement
             ' clears organization, account and subscriber, and an organization change clears the
             ' account unless organizations are filtered by account. So site goes first, and in the
             ' unfiltered case the account is written last.
-            If SystemSetting.LoadStandard.GetBoolean("Filter Organizations By Account").GetValueOrDefault() Then
+            If SystemSetting.LoadStandard.GetBoolean("Filter Organizations By Account") Then
                 'before, we need to put billing account so that the organization will filter by it
                 ResolveNewAccountingEntry_UpdateValueIfFound(auSch, BilledAssignmentAccounts.Fields.BillingAccountGUID, cmd)
                 ResolveNewAccountingEntry_UpdateValueIfFound(auSch, BilledAssignmentAccounts.Fields.OrganizationGUID, cmd)
@@ -956,13 +957,13 @@ Public Class BindAccountManagement
         Dim activeBALineSchema As BillingAccount = New BillingAccount()
 
         'update the charge type if needed
-        If Not cmd.ModelState.HashTable.Contains(activeBALineSchema.Fn(BillingAccount.Fields.IsOneTimeCharges)) Then Exit Sub
+        If Not cmd.ModelState.HashTable.Contains(activeBALineSchema.Fn(BillingAccount.Fields.Allow_One_Time_Charges)) Then Exit Sub
         ' Reached only when the result carries the account flags, in which case the form's fill
         ' info is replaced. A missing recurring or call flag reads as False.
         FrmMain.FillAccountingEntryInfo = New FillFromAccountValues
-        FrmMain.FillAccountingEntryInfo.IncludeOneTime = CBool(cmd.ModelState.HashTable(activeBALineSchema.Fn(BillingAccount.Fields.IsOneTimeCharges)))
-        FrmMain.FillAccountingEntryInfo.IncludeRecurring = CBool(cmd.ModelState.HashTable(activeBALineSchema.Fn(BillingAccount.Fields.IsRecurringCharges)))
-        FrmMain.FillAccountingEntryInfo.IncludeCalls = CBool(cmd.ModelState.HashTable(activeBALineSchema.Fn(BillingAccount.Fields.IsCallTicketCharges)))
+        FrmMain.FillAccountingEntryInfo.IncludeOneTime = CBool(cmd.ModelState.HashTable(activeBALineSchema.Fn(BillingAccount.Fields.Allow_One_Time_Charges)))
+        FrmMain.FillAccountingEntryInfo.IncludeRecurring = CBool(cmd.ModelState.HashTable(activeBALineSchema.Fn(BillingAccount.Fields.Allow_Recurring_Charges)))
+        FrmMain.FillAccountingEntryInfo.IncludeCalls = CBool(cmd.ModelState.HashTable(activeBALineSchema.Fn(BillingAccount.Fields.Allow_Call_Charges)))
 
         Dim newChargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType? = Me.DefaultChargeType
         ' DefaultChargeType takes priority over the type derived from the account flags.

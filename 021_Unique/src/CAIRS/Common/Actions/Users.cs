@@ -9,7 +9,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// User actions, along with the keys and schemas for user-site and user-organization
 	/// associations.
 	/// </summary>
-	public class Users : IActionClass, IActionSiteAssociation, IActionOrganizationAssociation
+	public class Users : IActionClass, IActionBasic, IActionSiteAssociation, IActionOrganizationAssociation
 	{
 		#region Constants
 		public const string ClassName = "Users";

@@ -10,6 +10,22 @@ namespace Unique.Framework.Generic.Association
     {
         public bool ShouldLoadDropDown { get; set; } = true;
 
+        /// <summary>
+        /// When set, the drop table's name column is used as given (e.g. an SQL expression) and is
+        /// not qualified with the drop table's name in the dropdown query.
+        /// </summary>
+        public bool ExcludeTableNameInDropdown { get; set; }
+
+        /// <summary>Display options of the associated-item column's dropdown.</summary>
+        public DropDownOptions DropDown { get; } = new DropDownOptions();
+
+        /// <summary>Display options of the associated-item column's dropdown.</summary>
+        public class DropDownOptions
+        {
+            /// <summary>When set, the caption the associated-item column shows instead of its name.</summary>
+            public string OverrideCaption { get; set; }
+        }
+
         public string AssociationTableName { get; private set; }
         public string RecordGuidFieldName { get; private set; }
         public string AssociatedGuidFieldName { get; private set; }

@@ -42,11 +42,12 @@ namespace Unique.Framework.Generic.Association
             if (ds.Tables.Contains(dropdownTableName))
                 return;
 
+            string dropNameField = p.ExcludeTableNameInDropdown ? p.DropNameFieldName : p.DropTableName + "." + p.DropNameFieldName;
             ICommandBuilder cmdDrop = daoManager.CreateCommandBuilder();
-            cmdDrop.AddRawSQLText("SELECT " + p.DropGuidFieldName + " AS ValueKEY, " + p.DropNameFieldName + " AS DataVALUE");
+            cmdDrop.AddRawSQLText("SELECT " + p.DropGuidFieldName + " AS ValueKEY, " + dropNameField + " AS DataVALUE");
             cmdDrop.AddFromClause(p.DropTableName);
             cmdDrop.AddOrderByClause();
-            cmdDrop.AddRawSQLText(p.DropNameFieldName);
+            cmdDrop.AddRawSQLText(dropNameField);
 
             using (var dbCmd = cmdDrop.BuildDbCommand())
             {
@@ -60,6 +61,8 @@ namespace Unique.Framework.Generic.Association
             {
                 Unique.CoreBase.Binding.ADONet.Properties.set_ColumnDropdownIsPreloaded(assocColumn, true);
                 Unique.CoreBase.Binding.ADONet.Properties.set_ColumnIsDropdown(assocColumn, true);
+                if (!string.IsNullOrEmpty(p.DropDown.OverrideCaption))
+                    assocColumn.Caption = p.DropDown.OverrideCaption;
             }
         }
     }

@@ -1,0 +1,83 @@
+// Stand-in for the dynamic billing engine's period commit (018 BillingRunCommit: load the billing
+// settings and the period's billing data, then commit the funding of the run). No part holds the
+// engine (its models, loaders and CompleteBillingPeriod managers); these classes do no work: the
+// first step throws, so nothing is committed.
+using System;
+using Unique.Utilities;
+
+namespace Unique.Framework.Billing.Dynamic.Model
+{
+    /// <summary>
+    /// Stand-in model of the dynamic billing settings; no loader fills it in this build.
+    /// </summary>
+    public class BillingSettingsModel
+    {
+    }
+
+    /// <summary>
+    /// Stand-in model of one billing period's data; it keeps the run and settings it is given.
+    /// </summary>
+    public class BillingData
+    {
+        public Unique.DTO.Table.BillingPeriodRun.DTOBasic Run { get; set; }
+        public BillingSettingsModel Settings { get; set; }
+    }
+}
+
+namespace Unique.Framework.Billing.Dynamic.Execution
+{
+    /// <summary>
+    /// Stand-in: loading the dynamic billing settings is not part of this build.
+    /// </summary>
+    public static class LoadBillingSettings
+    {
+        /// <summary>
+        /// Throws: the dynamic billing engine is not part of this build (its caller has no model state).
+        /// </summary>
+        public static Unique.Framework.Billing.Dynamic.Model.BillingSettingsModel Load()
+        {
+            throw new UniqueException("The dynamic billing engine is not part of this build.");
+        }
+    }
+
+    /// <summary>
+    /// Stand-in: loading a billing period's data is not part of this build.
+    /// </summary>
+    public static class LoadBillingPeriodData
+    {
+        /// <summary>
+        /// Throws: the dynamic billing engine is not part of this build (its caller has no model state).
+        /// </summary>
+        public static Unique.Framework.Billing.Dynamic.Model.BillingData Load(Unique.DTO.Table.BillingPeriodRun.DTOBasic run, Unique.Framework.Billing.Dynamic.Model.BillingSettingsModel settings)
+        {
+            throw new UniqueException("The dynamic billing engine is not part of this build.");
+        }
+    }
+}
+
+namespace Unique.Framework.Billing.Dynamic.Execution.CompleteBillingPeriod
+{
+    /// <summary>
+    /// Stand-in: committing a billing period is not part of this build.
+    /// </summary>
+    public class CommitBillingPeriodManager : IDisposable
+    {
+        private bool m_disposed;
+
+        /// <summary>
+        /// Throws: the dynamic billing engine is not part of this build (its caller has no model state).
+        /// </summary>
+        public void DoProcess(Unique.Framework.Billing.Dynamic.Model.BillingData billingData)
+        {
+            throw new UniqueException("The dynamic billing engine is not part of this build.");
+        }
+
+        /// <summary>
+        /// Holds nothing to release; marks the manager disposed.
+        /// </summary>
+        public void Dispose()
+        {
+            m_disposed = true;
+        }
+    }
+}
