@@ -207,8 +207,8 @@ Public Class AccountBillDetailControl
         Dim TempTotal As Decimal = 0
         Dim ds As DataSet = CType(ms.HashTable("DataSet"), DataSet)
 
-        Dim fieldPaidThrough As String = oneConversion.Fn(BillingAccountFunding.Fields.PaidThroughDate)
-        Dim fieldAmount As String = oneConversion.Fn(BillingAccountFunding.Fields.Amount)
+        Dim fieldPaidThrough As String = oneConversion.Fn(BillingAccountFunding.Fields.endDate)
+        Dim fieldAmount As String = oneConversion.Fn(BillingAccountFunding.Fields.Net_Payment)
 
         If ADOMod.IsDatasetWithTable(ds) Then
             For Each dr As DataRow In ds.Tables(0).Rows
@@ -370,7 +370,7 @@ Public Class AccountBillDetailControl
         ' the current culture.
         If bandByParent.Columns.Exists(TimeFieldName) Then bandByParent.Columns(TimeFieldName).Format = "t"
 
-        Dim RunFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.TotalHours.ToString
+        Dim RunFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Minutes.ToString
         If bandByParent.Columns.Exists(RunFieldName) Then bandByParent.Columns(RunFieldName).Format = "n"
 
     End Sub
@@ -427,21 +427,21 @@ Public Class AccountBillDetailControl
         HelperGroup = m_treeNumberCircuitSummary.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("PortalChargesOneTime.LIST", Nothing, Nothing, Nothing, Nothing, "One-time charges"), False)
         ' Each child band is tied to its parent summary row through the summary's GUID column,
         ' passed as the "GUID" search value.
-        HelperGroup.ParentRowSearchColumns.Add(New UniqueModelStateItem(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.GUID, False), "GUID"))
-        TreeHelper.TreeControllerSearch(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.CostType, False), True, HelperGroup.ParentRowSearchColumns, Nothing)
+        HelperGroup.ParentRowSearchColumns.Add(New UniqueModelStateItem(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.BilledHistoryGUID, False), "GUID"))
+        TreeHelper.TreeControllerSearch(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Item_Number_or_Name, False), True, HelperGroup.ParentRowSearchColumns, Nothing)
         HelperGroup.BandCaption = "One-Time charges"
         HelperGroup.BandCaptionVisible = Infragistics.Win.DefaultableBoolean.True
 
 
         HelperGroup = m_treeNumberCircuitSummary.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("PortalChargesRecurring.LIST", Nothing, Nothing, Nothing, Nothing, "Recurring charges"), False)
-        HelperGroup.ParentRowSearchColumns.Add(New UniqueModelStateItem(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.GUID, False), "GUID"))
-        TreeHelper.TreeControllerSearch(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.CostType, False), True, HelperGroup.ParentRowSearchColumns, Nothing)
+        HelperGroup.ParentRowSearchColumns.Add(New UniqueModelStateItem(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.BilledHistoryGUID, False), "GUID"))
+        TreeHelper.TreeControllerSearch(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Item_Number_or_Name, False), True, HelperGroup.ParentRowSearchColumns, Nothing)
         HelperGroup.BandCaption = "Recurring charges"
         HelperGroup.BandCaptionVisible = Infragistics.Win.DefaultableBoolean.True
 
         HelperGroup = m_treeNumberCircuitSummary.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("ActiveCalls.LIST.ByBilledHistory", Nothing, Nothing, Nothing, Nothing, "Calls"), False)
-        HelperGroup.ParentRowSearchColumns.Add(New UniqueModelStateItem(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.GUID, False), "GUID"))
-        TreeHelper.TreeControllerSearch(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.CostType, False), True, HelperGroup.ParentRowSearchColumns, CallRecordList.Fields.GUID.ToString)
+        HelperGroup.ParentRowSearchColumns.Add(New UniqueModelStateItem(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.BilledHistoryGUID, False), "GUID"))
+        TreeHelper.TreeControllerSearch(ViewStruc.Fn(View.BilledHistoryCombinedCostByExtensionSummary.Fields.Item_Number_or_Name, False), True, HelperGroup.ParentRowSearchColumns, CallRecordList.Fields.GUID.ToString)
         HelperGroup.BandCaption = "Calls"
         HelperGroup.BandCaptionVisible = Infragistics.Win.DefaultableBoolean.True
 
@@ -454,7 +454,7 @@ Public Class AccountBillDetailControl
         Dim TimeFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Call_Time.ToString
         If HelperGroup.GridBand.Columns.Exists(TimeFieldName) Then HelperGroup.GridBand.Columns(TimeFieldName).Format = "t"
 
-        Dim RunFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.TotalHours.ToString
+        Dim RunFieldName As String = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Minutes.ToString
         If HelperGroup.GridBand.Columns.Exists(RunFieldName) Then HelperGroup.GridBand.Columns(RunFieldName).Format = "n"
 
     End Sub
@@ -594,7 +594,7 @@ Public Class AccountBillDetailControl
 
             Dim FieldOneTimeCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.One_Time_Charges, False)
 
-            Dim OneTimeChargesCurrent = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.OneTimeCharges))
+            Dim OneTimeChargesCurrent = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.Total_OneTime_Charge))
             Dim OneTimeChargesNotPaid = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.OneTimeNotPaid))
 
             drCurrentCharges(FieldOneTimeCharges) = OneTimeChargesCurrent
@@ -603,7 +603,7 @@ Public Class AccountBillDetailControl
 
             Dim FieldRecurringCharges As String = billSummaryData.Fn(InMemory.BillSummaryData.Fields.Recurring_Charges, False)
 
-            Dim RecurringChargesCurrent = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.RecurringCharges))
+            Dim RecurringChargesCurrent = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.Total_Recurring_Charge))
             Dim RecurringChargesNotPaid = ConvertNullableDecimal(m_selectedBillHistory.FieldValue(BilledHistory.Fields.RecurringNotPaid))
 
             drCurrentCharges(FieldRecurringCharges) = RecurringChargesCurrent

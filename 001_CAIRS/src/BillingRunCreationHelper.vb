@@ -110,7 +110,7 @@ Public Class BillingRunCreationHelper
 				End If
 			End If
 
-			If frm.ViewModel.BillingRunType = DTO.Table.BillingPeriodRun.BillingRunType.Billing Then
+			If frm.ViewModel.BillingRunType = DTO.Table.BillingPeriodRun.BillingRunType.Standard Then
 				frm.ViewModel.ShowBillDefaultOption = True
 				frm.ViewModel.ShowBillAdjustmentOption = True
 			End If

@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.Threading
 Imports Unique.CAIRS.WPF
 Imports Unique.DataFile.XLSX.Reader
+Imports Unique.Utilities
 
 Public Class BulkImportFileUploadHelper
     Public Property Source As New Framework.BulkImport.DataImportSourceHelper
@@ -22,7 +23,7 @@ Public Class BulkImportFileUploadHelper
         RemoveHandler Source.CancelUpload, AddressOf CancelUpload
     End Sub
 
-    Public Sub InitializeData(ByVal projectDTO As DTO.Table.BulkImportProject.DTOBasic)
+    Public Sub InitializeData(ByVal projectDTO As Unique.DTO.Table.BulkImportProject.DTOBasic)
         Me.Data = Framework.BulkImport.BulkUploadData.StartNew(projectDTO, Me.Source)
     End Sub
 

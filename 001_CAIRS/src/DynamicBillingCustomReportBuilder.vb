@@ -47,7 +47,7 @@ Public Class DynamicBillingCustomReportBuilder
       ReportGUID = ffrmSelect.TemplateGUID
       If ReportGUID = Guid.Empty Then Exit Sub
       Dim model As New ModelState("BillingRun.SELECT.ReportTemplate")
-      model.HashTable(DynamicBillingCustomReportSection.Fields.DynamicBillingCustomReportFk.ToString) = ReportGUID
+      model.HashTable(DynamicBillingCustomReportSection.Fields.DynamicBillingCustomReportMainGUID.ToString) = ReportGUID
       model.HashTable(BillingPeriodAggregate.Fields.GUID.ToString) = BillingRunGUID
       ' Work continues in the callback after this dialog is disposed. Only the template guid is
       ' carried over.
@@ -85,7 +85,7 @@ Public Class DynamicBillingCustomReportBuilder
     Dim columnKey As DataColumn = dtValues.Columns(promptSchema.FnValueKey)
     Properties.ColumnHiddenBySystem(columnKey) = True
     dtValues.Columns(promptSchema.FnDataValue).Caption = "Value"
-    For Each file As DynamicBillingCustomReportFileInfo.DTOBasic In helper.ReportModel.DTOFileList
+    For Each file As Unique.DTO.Table.DynamicBillingCustomReportFileInfo.DTOBasic In helper.ReportModel.DTOFileList
       If Not file.PromptUserForValue Then Continue For
       Dim value As Object = helper.GetFileDataFromSource(file)
       Dim row As DataRow = promptSchema.AddToTable(dtValues,

@@ -230,8 +230,8 @@ Public Class Frm411TemplateColumnMapDetail
     ''' The keys come from the schema class so that grid column keys match the saved column names.
     ''' </summary>
     Dim fldGuid As String = schColMap.Fn(Interface411_ColumnMapping.Fields.GUID)
-    Dim fld411Guid As String = schColMap.Fn(Interface411_ColumnMapping.Fields._411TemplateGUID)
-    Dim fldIndex As String = schColMap.Fn(Interface411_ColumnMapping.Fields.ColumnIndex)
+    Dim fld411Guid As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Interface411GUID)
+    Dim fldIndex As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Sort_Index)
     Dim fldTName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Table_Name)
     Dim fldFName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Field_Name)
     Dim fldCName As String = schColMap.Fn(Interface411_ColumnMapping.Fields.Custom_Name)
@@ -317,8 +317,8 @@ Public Class Frm411TemplateColumnMapDetail
 
         ' These two names are skipped whichever table or view is selected, not only for
         ' SubscriberMain.
-        Dim SkippedFieldName1 As String = Schema.SubscriberMain.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.SubscriberNameLast)
-        Dim SkippedFieldName2 As String = Schema.SubscriberMain.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.SubscriberNameFirst)
+        Dim SkippedFieldName1 As String = Schema.SubscriberMain.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.Last_Name)
+        Dim SkippedFieldName2 As String = Schema.SubscriberMain.Fn(Unique.CAIRS.Common.Schema.SubscriberMain.Fields.First_Name)
 
         With dtSelFields
             If Not fldColl Is Nothing Then
@@ -368,7 +368,7 @@ Public Class Frm411TemplateColumnMapDetail
                 Dim schemaCls As New Interface411_ColumnMapping
 
                 ' New grid rows are tied to this template, so inserts belong to it.
-                rowMgr.UpdateFieldIfFound(schemaCls.Fn(Interface411_ColumnMapping.Fields._411TemplateGUID), m_templateGuid)
+                rowMgr.UpdateFieldIfFound(schemaCls.Fn(Interface411_ColumnMapping.Fields.Interface411GUID), m_templateGuid)
 
                 Return rowMgr
 

@@ -70,7 +70,7 @@ Public Class FrmAddressDetails
 
         Dim band As Infragistics.Win.UltraWinGrid.UltraGridBand
         band = amcAddress.TheGrid.DisplayLayout.Bands(0)
-        band.Columns(m_schAddress.Fn(Schema.Address.Address_Country)).ValueList = vl
+        band.Columns(m_schAddress.Fn(Schema.Address.Fields.Country_Region)).ValueList = vl
 
     End Sub
 
@@ -81,7 +81,7 @@ Public Class FrmAddressDetails
             modState = New ModelState("Address.DELETE")
             ' Reads the ID from the first row of the first table. With no row this throws, and the
             ' not-deleted message is shown.
-            modState.HashTable.Add("GUID", New Guid(amcAddress.DisplayData.Tables(0).Rows(0).Item(m_schAddress.Fn(Schema.Address.Address_address_id)).ToString))
+            modState.HashTable.Add("GUID", New Guid(amcAddress.DisplayData.Tables(0).Rows(0).Item(m_schAddress.Fn(Schema.Address.Fields.GUID)).ToString))
 
             WinController.TransferControl(modState)
             ' The popup closes only when the DELETE reports success.

@@ -110,7 +110,7 @@ Public Class FrmAlternateReportSelectionDialog
         If Not p_activeRow Is Nothing Then
             ' The GUID is read from the active row's cell whose key is the template GUID field
             ' name.
-            Me.TemplateGUID = GuidHelper.ObjectToGuid(p_activeRow.Cells(Me.SchTemplate.Fn(ReportConfigurationMain.Fields.ReportConfigurationMainGUID, False)).Value)
+            Me.TemplateGUID = GuidHelper.ObjectToGuid(p_activeRow.Cells(Me.SchTemplate.Fn(ReportConfigurationMain.Fields.GUID, False)).Value)
             Return True
         Else
             DisplayMessage.Show("Please select a report template.", "Report Template not Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -278,15 +278,15 @@ Public Class FrmBillDeliveryManagerListMain
         mainGroup.AddItemToSearch(New Item(schema.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Type), "=", CByte(AccountType), DbType.Byte, schema.BillingAccount.TableName))
         Select Case showKey
             Case CustomKeys.ShowReadyToPrint
-                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.Printed), " IS ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
-                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.deleted), " IS NOT ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
+                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.PrintedOn), " IS ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
+                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.DeliveredOn), " IS NOT ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
             Case CustomKeys.ShowPrintedBills
-                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.Printed), " IS NOT ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
-                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.deleted), " IS NOT ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
+                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.PrintedOn), " IS NOT ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
+                mainGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.DeliveredOn), " IS NOT ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
             Case CustomKeys.ShowBillsNotDelivered
                 Dim subGroup As New Group(SearchOperator.OR)
                 ' An OR group holding a single item matches the same rows as the item alone.
-                subGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.deleted), " IS ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
+                subGroup.AddItemToSearch(New Item(schema.BilledHistory.Fn(BilledHistory.Fields.DeliveredOn), " IS ", DBNull.Value, DbType.Date, schema.BilledHistory.TableName))
                 mainGroup.AddGroupToSearch(subGroup)
             Case Else
                 Throw New ApplicationException("Invalid show key for bill list.")

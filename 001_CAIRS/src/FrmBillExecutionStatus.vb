@@ -47,13 +47,13 @@ Public Class FrmBillExecutionStatus
             Me.lblProgressDetails.Invoke(d, New Object() {value})
         Else
 
-            Dim acctsFailed As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsFailed))
-            Dim acctsProc As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsProc))
-            Dim acctsBilled As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsBilled))
-            Dim acctsCurr As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsCurr))
-            Dim totAccts As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsTot))
-            Dim acctsUnassigned As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsUnassigned))
-            Dim acctsClosedSus As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.AcctsClosedSus))
+            Dim acctsFailed As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Failed))
+            Dim acctsProc As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Accounts_Processed))
+            Dim acctsBilled As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Bills_Succeeded))
+            Dim acctsCurr As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Accounts_Already_Current))
+            Dim totAccts As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Accounts_In_Cycle))
+            Dim acctsUnassigned As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Unassigned_Accounts))
+            Dim acctsClosedSus As Integer = GetInteger(value, _billCycleHist.Fn(Schema.BillingCycleHistory.Fields.Total_Closed_Or_Suspended_Accounts_Not_Billed))
 
             ' {0} puts each count on its own indented line, e.g. "Processing 40 of 100" followed
             ' by "Accounts Billed: 38".
@@ -72,7 +72,7 @@ Public Class FrmBillExecutionStatus
             ' closes the window.
             If stat = Schema.BillingCycleHistory.Status.Preprocessing OrElse _
                                 stat = Schema.BillingCycleHistory.Status.PostProcessing OrElse _
-                                stat = Schema.BillingCycleHistory.Status.Processing Then
+                                stat = Schema.BillingCycleHistory.Status.Started Then
                 lblCurrentProcess.Text = String.Format("{0}...", stat.ToString.Replace("_", " "))
             Else
                 lblCurrentProcess.Text = stat.ToString.Replace("_", " ")
@@ -95,11 +95,11 @@ Public Class FrmBillExecutionStatus
 
         Try
             Dim mState As New ModelState("BillingCycleHistory.SELECT")
-            mState.HashTable(ModelState.key.Guid) = _billHistGuid
+            mState.HashTable(ModelState.Key_GUID) = _billHistGuid
 
             TransferControl(mState)
 
-            Dim billHist As DataSet = CType(mState.HashTable(ModelState.key.DataSet), DataSet)
+            Dim billHist As DataSet = CType(mState.HashTable(ModelState.Key_DataSet), DataSet)
             Dim row As DataRow = billHist.Tables(_billCycleHist.TableName).Rows(0)
 
             SetText(row)

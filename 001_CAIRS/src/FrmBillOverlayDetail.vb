@@ -21,11 +21,11 @@ Public Class FrmBillOverlayDetail
         ' while the editor is being filled.
         m_loading = True
         Dim bolo As New Unique.CAIRS.Common.Schema.BillOverlay
-        Me.UltraTextEditor1.Text = Replace(Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayText, False), True, False).ToString, "<br/>", vbNewLine)
+        Me.UltraTextEditor1.Text = Replace(Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Text, False), True, False).ToString, "<br/>", vbNewLine)
         m_loading = False
         ' An image that fails to load is reported, but loading still goes on to the base call.
         Try
-            LoadImageControl(Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayImage, False), True, False))
+            LoadImageControl(Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_Binary_Data, False), True, False))
             Dim imageFileName As String = Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_File_Name, False), True, False).ToString
             Me.bannerImage.BannerLabelText = "Attached Image - " & imageFileName
         Catch ex As Exception
@@ -38,7 +38,7 @@ Public Class FrmBillOverlayDetail
         Dim bolo As New Unique.CAIRS.Common.Schema.BillOverlay
         ' Only the CR LF pair of vbNewLine becomes "<br/>"; two typed lines "a" and "b" are stored
         ' as "a<br/>b", the reverse of the load.
-        Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayText, False), True, False) = Unique.Utilities.StringManip.StringToDbObject(Replace(Me.UltraTextEditor1.Text, vbNewLine, "<br/>"))
+        Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Text, False), True, False) = Unique.Utilities.StringManip.StringToDbObject(Replace(Me.UltraTextEditor1.Text, vbNewLine, "<br/>"))
     End Sub
     Friend Sub LoadImageControl(imageBytes As Object)
         Try
@@ -60,7 +60,7 @@ Public Class FrmBillOverlayDetail
             ' record keeps its previous image and file name.
             LoadImageControl(imageBytes)
             Dim bolo As New Unique.CAIRS.Common.Schema.BillOverlay
-            Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayImage, False), True, False) = imageBytes
+            Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_Binary_Data, False), True, False) = imageBytes
             Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_File_Name, False), True, False) = imageFileName
             Me.bannerImage.BannerLabelText = "Attached Image - " & imageFileName
         Catch ex As Exception
@@ -71,7 +71,7 @@ Public Class FrmBillOverlayDetail
         LoadImageControl(DBNull.Value)
         Dim bolo As New Unique.CAIRS.Common.Schema.BillOverlay
         ' Image and file name are cleared together so they stay in step.
-        Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.OverlayImage, False), True, False) = DBNull.Value
+        Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_Binary_Data, False), True, False) = DBNull.Value
         Me(bolo.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_File_Name, False), True, False) = DBNull.Value
         Me.bannerImage.BannerLabelText = "Attached Image"
     End Sub

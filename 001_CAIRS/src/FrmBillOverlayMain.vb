@@ -21,7 +21,7 @@ Partial Public Class FrmBillOverlayMain
 
 
     Public Sub New(ByVal p_Callback As Callback)
-        MyBase.New(p_Callback, New Unique.CAIRS.Common.Actions.BillOverlay, GetSettings)
+        MyBase.New(p_Callback, New Unique.CAIRS.Common.Actions.BillOverlay, GetSettings, Nothing)
 
 
         ' This call is required by the Windows Form Designer.
@@ -131,27 +131,27 @@ Partial Public Class FrmBillOverlayMain
         Dim overlaySchema As New Unique.CAIRS.Common.Schema.BillOverlay
 
         Dim GuidField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.GUID)
-        Dim contentTypeField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.ContentType)
-        Dim fontField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Font)
+        Dim contentTypeField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Element_Type)
+        Dim fontField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Font_Name)
         Dim fontSizeField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Font_Size)
         Dim fontBoldField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Bold)
         Dim fontItalicField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Italic)
         Dim fontUnderlineField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Underline)
         Dim textField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Text)
         Dim fontColorField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Color)
-        Dim imageField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image)
+        Dim imageField As String = overlaySchema.Fn(Unique.CAIRS.Common.Schema.BillOverlay.Fields.Image_Binary_Data)
 
 
         ' A text element needs text and an image element needs an image. Otherwise the user gets a
         ' message and no preview. Other content types pass unchecked.
-        If CType(m_frmDetails(contentTypeField, True), Short) = BillOverLayContentType.Text Then
+        If CType(m_frmDetails(contentTypeField, True), Short) = Unique.CAIRS.Common.Schema.BillOverlay.ElementType.Text Then
             If m_frmDetails(textField, True) Is System.DBNull.Value Then
                 DisplayMessage.ShowMessage("Cannot put null string on billing report element")
                 Return
             End If
         End If
 
-        If CType(m_frmDetails(contentTypeField, True), Short) = BillOverLayContentType.Image Then
+        If CType(m_frmDetails(contentTypeField, True), Short) = Unique.CAIRS.Common.Schema.BillOverlay.ElementType.Image Then
             If m_frmDetails(imageField, True) Is System.DBNull.Value Then
                 DisplayMessage.ShowMessage("Cannot put null image on  billing report element")
                 Return

@@ -51,7 +51,7 @@ Public Class FrmBillingCyclePlanDetail
         ' the load failed.
         grdPlanDates.AfterLoadData()
         If act.ModelState.Exception IsNot Nothing Then
-            grdPlanDates.Exception = act.ModelState.Exception
+            grdPlanDates.LoadException = act.ModelState.Exception
             Exit Sub
         End If
 
@@ -63,9 +63,9 @@ Public Class FrmBillingCyclePlanDetail
         m_lstProperties = New BillingCyclePlanBinding.PlanPropertyList(lstValues(0))
 
         grdPlanProperties.uGrid.ResetLayouts()
-        Main.ApplyStandardGridAppearance(grdPlanProperties.uGrid)
+        Displays.ApplyStandardGridAppearance(grdPlanProperties.uGrid)
 
-        Main.ApplyStandardCardViewProperties(grdPlanProperties.uGrid.Rows.Band, False, True)
+        Displays.ApplyStandardCardViewProperties(grdPlanProperties.uGrid.Rows.Band, False, True)
         grdPlanProperties.DataSource = m_lstProperties
         grdPlanProperties.uGrid.Rows.Band.CardView = True
         grdPlanProperties.SetEditabilityAfterDataLoaded(New Unique.CAIRS.Common.Actions.BillingCyclePlan())

@@ -12,7 +12,7 @@ Class FrmBillingFinancialSummaryDetail
 
     Private WithEvents m_treeBills As CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController
     Private schUFSummary As New Unique.CAIRS.Common.Schema.View.UFFinancialSummary
-    Private fldDate As String = schUFSummary.Fn(Unique.CAIRS.Common.Schema.View.UFBaseSummary.Fields.Date)
+    Private fldDate As String = schUFSummary.Fn(Unique.CAIRS.Common.Schema.View.UFBaseSummary.Fields.Bill_To_Date)
     Private fldSiteGUID As String = schUFSummary.Fn(Unique.CAIRS.Common.Schema.View.UFBaseSummary.Fields.SiteGUID)
 
 
@@ -43,7 +43,7 @@ Class FrmBillingFinancialSummaryDetail
 
         Dim mstGetSiteAssoc As New Unique.Utilities.ModelState("UFSummaryProjectSiteAssoc.LIST")
         mstGetSiteAssoc.HashTable.Add("ProjectGUID", detailRecordGuid)
-        Unique.UtilityBase.WinController.TransferControl(mstGetSiteAssoc)
+        WinController.TransferControl(mstGetSiteAssoc)
 
         Dim dsSiteAssoc As DataSet = mstGetSiteAssoc.HashTable("DataSet")
         RefreshAddModifyCtrl(dsSiteAssoc.Tables(0))
@@ -104,11 +104,11 @@ Class FrmBillingFinancialSummaryDetail
                                                             New Generic.UniqueActionSet("BillExecution.LIST.BillingCombinedFinancialSummary", Nothing, Nothing, Nothing, Nothing, Me.srchBills.BannerLabelText))
             Dim ls As New List(Of Unique.Utilities.UniqueModelStateItem)
 
-            Dim grpSearch As New Search.Group(SearchOperator.AND)
+            Dim grpSearch As New Unique.Utilities.Search.Group(SearchOperator.AND)
 
-            Dim grpDate As New Search.Group(SearchOperator.AND)
-            grpDate.AddItemToSearch(New Search.Item(fldDate, ">=", FromDate, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
-            grpDate.AddItemToSearch(New Search.Item(fldDate, "<=", ToDate, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+            Dim grpDate As New Unique.Utilities.Search.Group(SearchOperator.AND)
+            grpDate.AddItemToSearch(New Unique.Utilities.Search.Item(fldDate, ">=", FromDate, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+            grpDate.AddItemToSearch(New Unique.Utilities.Search.Item(fldDate, "<=", ToDate, DbType.Date, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             grpSearch.AddGroupToSearch(grpDate)
             ' The site filter is added only when associations exist. With none, the grid shows
             ' every site's figures in the date range.
@@ -130,12 +130,12 @@ Class FrmBillingFinancialSummaryDetail
     Private Function SiteSearchGroup(ByVal dtSiteAssoc As DataTable) As Unique.Utilities.Search.Group
         ' OR group with one item per associated site, so a row matches if its site is any of them.
         ' The caller ANDs this with the date group.
-        Dim grpSearchSites As New Search.Group(SearchOperator.[OR])
+        Dim grpSearchSites As New Unique.Utilities.Search.Group(SearchOperator.[OR])
         Dim schSiteAssoc As New Unique.CAIRS.Common.Schema.UFSummaryProjectSiteAssoc
         Dim fieldSiteGuid As String = schSiteAssoc.Fn(Unique.CAIRS.Common.Schema.UFSummaryProjectSiteAssoc.Fields.SiteGUID)
 
         For Each Row As DataRow In dtSiteAssoc.Rows
-            grpSearchSites.AddItemToSearch(New Search.Item(fldSiteGUID, "=", Unique.Utilities.GuidHelper.ObjectToGuid(Row.Item(fieldSiteGuid)), DbType.Guid))
+            grpSearchSites.AddItemToSearch(New Unique.Utilities.Search.Item(fldSiteGUID, "=", Unique.Utilities.GuidHelper.ObjectToGuid(Row.Item(fieldSiteGuid)), DbType.Guid))
         Next
 
         Return grpSearchSites
@@ -148,7 +148,7 @@ Class FrmBillingFinancialSummaryDetail
         model.HashTable.Add("ToDate", ToDate.ToShortDateString & Space(1) & ToDate.ToLongTimeString)
         model.HashTable.Add("DataTable", dtSiteAssoc)
 
-        Unique.UtilityBase.WinController.TransferControl(model)
+        WinController.TransferControl(model)
 
         ' A null total, such as when no records fall in the range, is shown as zero.
         If model.HashTable("Total_Amount") Is DBNull.Value Then

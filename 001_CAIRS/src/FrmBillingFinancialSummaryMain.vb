@@ -211,13 +211,13 @@ Public Class FrmBillingFinancialSummaryMain
         End If
 
         ' Confirm the finanical summary data exists on the server.
-        Dim state As New Utilities.ModelState("UFSummaryProject.LIST.GetTableFinancialSummaryInTheRange")
+        Dim state As New Unique.Utilities.ModelState("UFSummaryProject.LIST.GetTableFinancialSummaryInTheRange")
         state.HashTable("FromDate") = Me.FrmDetails.FromDate
         state.HashTable("ToDate") = Me.FrmDetails.ToDate
         state.HashTable("Name") = Me.FrmDetails.ProjectName
         state.HashTable("DataTable") = Me.SiteAssocDataTable()
 
-        WinServices.WinController.TransferControl(state)
+        WinController.TransferControl(state)
         Dim dsMain As DataSet = state.HashTable("DataSet")
         ' An empty result only shows a message. No export file is written.
         If Not dsMain.Tables(0) Is Nothing AndAlso dsMain.Tables(0).Rows.Count > 0 Then
@@ -239,7 +239,7 @@ Public Class FrmBillingFinancialSummaryMain
 
             Dim billSchema As Schema.View.UFBaseSummary = displayList.SchemaRef
             Dim billTable As DataTable = dsMain.Tables(0)
-            Dim billHelper As New Unique.CAIRS.Common.Helpers.Billing.SystemFinancialSummary(billTable)
+            Dim billHelper As New Unique.CAIRS.Common.Helpers.SystemFinancialSummary(billTable)
 
             Dim subHelper As New Unique.CAIRS.Common.Helpers.Billing.ExportFinancialSummary
             'Create Schema for Project Export
@@ -260,7 +260,7 @@ Public Class FrmBillingFinancialSummaryMain
                 subHelper.DATEValue = billHelper.BillToDate
                 ' Keeps the last two characters of the fiscal year, for example "2024" becomes
                 ' "24". A shorter value is kept whole.
-                subHelper.FY = Right(billHelper.FiscalYear, 2)
+                subHelper.FY = Microsoft.VisualBasic.Right(billHelper.FiscalYear, 2)
                 subHelper.DESC = billHelper.GetExportDescription
                 subHelper.M_F_C = billHelper.MissionFundedCost
                 subHelper.INV_NUM = billHelper.InvoiceNumber

@@ -15,6 +15,14 @@ Public Class FrmBillingReportCombinedDetail
     Inherits FrmGenericEditDetails
 
     Private m_formDisplayOption As Long
+    ''' <summary>
+    ''' The display options this form is opened with: the combined setup menu's ScreenOption values
+    ''' (official combined 1, unofficial combined 0), under the names the sub-report filter uses.
+    ''' </summary>
+    Friend Enum FormDisplayOptions As Long
+        NewDefaultCairsReports = FrmBillingReportCombinedMenu.ScreenOption.OfficialCombined
+        CustomCairsReports = FrmBillingReportCombinedMenu.ScreenOption.UnofficialCombined
+    End Enum
 
     Public Sub New(formDisplayOption As Long)
         Me.New() 'When you add overloads to a VB.NET Form, ensure you call the overload within the New() constructor (VB won't do this for you)
@@ -60,15 +68,15 @@ Public Class FrmBillingReportCombinedDetail
         Dim schCombined As ReportConfigurationCombined = New ReportConfigurationCombined()
         Dim args As New DragDropSortedTreeRowHelper.NewEventArgs()
         args.TreeData = treeData
-        args.FnKeyField = schCombined.Fn(ReportConfigurationCombined.Fields.fnREP1_FK_DEFT_BILL_RPRT, False)
-        args.FnSortOrder = schCombined.Fn(ReportConfigurationCombined.Fields.fnREP1_LIST_SORT_ORDER, False)
+        args.FnKeyField = schCombined.Fn(ReportConfigurationCombined.Fields.SubReportConfigurationGUID, False)
+        args.FnSortOrder = schCombined.Fn(ReportConfigurationCombined.Fields.Sort_Order, False)
 
         Return New DragDropSortedTreeRowHelper(args)
     End Function
     Private Function CreateSearchGroupItemType() As Unique.Utilities.Search.Group
         Dim group As New Group(SearchOperator.AND)
         Dim schMain As New ReportConfigurationMain()
-        Dim sysCat As String = schMain.Fn(ReportConfigurationMain.Fields.fnREP_SYS_CATEGORY, False)
+        Dim sysCat As String = schMain.Fn(ReportConfigurationMain.Fields.System_Category, False)
 
         Select Case Me.m_formDisplayOption
             Case FormDisplayOptions.NewDefaultCairsReports
@@ -165,7 +173,7 @@ Public Class FrmBillingReportCombinedDetail
     ''' </summary>
     Private Sub SwapPosition(ByVal oldRow As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal newRow As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal schCombined As ReportConfigurationCombined)
 
-        Dim sortOrderFld As String = schCombined.Fn(ReportConfigurationCombined.Fields.fnREP1_LIST_SORT_ORDER, False)
+        Dim sortOrderFld As String = schCombined.Fn(ReportConfigurationCombined.Fields.Sort_Order, False)
         Dim oldValue As Object = newRow.Cells(sortOrderFld).Value
         newRow.Cells(sortOrderFld).Value = oldRow.Cells(sortOrderFld).Value
         oldRow.Cells(sortOrderFld).Value = oldValue
@@ -188,7 +196,7 @@ Public Class FrmBillingReportCombinedDetail
     Private Sub m_treeItem_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeItem.AfterRowAdded
         Dim schCombined As New ReportConfigurationCombined
         ' New rows are linked to the record being edited.
-        e.rowManagerForNewRow.UpdateFieldIfFound(schCombined.Fn(ReportConfigurationCombined.Fields.fnREP1_FK_DEFT_RPRT_TMPL, False), Me.GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(schCombined.Fn(ReportConfigurationCombined.Fields.MasterReportConfigurationGUID, False), Me.GuidFieldValue)
         Me.m_dragHelper.SetSortOrderFieldForNewRow(e.rowManagerForNewRow)
     End Sub
 

@@ -141,8 +141,8 @@ Public Class FrmBillingReportCustomSetupDetail
         Dim ddNew As New ControlUtilities.DragDropSortedTreeRowHelper.NewEventArgs
 
         ddNew.TreeData = treeData
-        ddNew.FnKeyField = schBase.FnBase(BaseReportConfigurationSection.BaseFields.PK, False)
-        ddNew.FnSortOrder = schBase.FnBase(BaseReportConfigurationSection.BaseFields.SORT_ORDER, False)
+        ddNew.FnKeyField = schBase.FnBase(BaseReportConfigurationSection.BaseFields.GUID, False)
+        ddNew.FnSortOrder = schBase.FnBase(BaseReportConfigurationSection.BaseFields.Position, False)
 
         Return New ControlUtilities.DragDropSortedTreeRowHelper(ddNew)
 
@@ -254,10 +254,10 @@ Public Class FrmBillingReportCustomSetupDetail
         If myRowManager(fnElementType) Is DBNull.Value Then
 
             Select Case columnUpdatedKey
-                Case Schema.BaseReportConfigurationSection.BaseFields.CUSTOM_FIELD_NAME.ToString
-                    myRowManager.UpdateFieldIfFound(fnElementType, Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Field)
-                Case Schema.BaseReportConfigurationSection.BaseFields.CUSTOM_TEXT.ToString
-                    myRowManager.UpdateFieldIfFound(fnElementType, Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Text)
+                Case Schema.BaseReportConfigurationSection.BaseFields.Element_Data_Field.ToString
+                    myRowManager.UpdateFieldIfFound(fnElementType, Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Data_Field_Value)
+                Case Schema.BaseReportConfigurationSection.BaseFields.Text.ToString
+                    myRowManager.UpdateFieldIfFound(fnElementType, Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Text_Only)
                 Case Else
                     Exit Sub
             End Select
@@ -286,7 +286,7 @@ Public Class FrmBillingReportCustomSetupDetail
     ''' </summary>
     Private Sub TreeManageAfterRowAdded(ByVal schBase As BaseReportConfigurationSection, ByVal treeData As ControlUtilities.GridTreeController.UniqueGridTreeController, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs, ByVal dragManager As ControlUtilities.DragDropSortedTreeRowHelper)
 
-        e.rowManagerForNewRow.UpdateFieldIfFound(schBase.FnBase(BaseReportConfigurationSection.BaseFields.BILLING_REPORT_TEMPLATE_GUID, False), Me.GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(schBase.FnBase(BaseReportConfigurationSection.BaseFields.ReportConfigurationGUID, False), Me.GuidFieldValue)
 
         dragManager.SetSortOrderFieldForNewRow(e.rowManagerForNewRow)
 
@@ -300,7 +300,7 @@ Public Class FrmBillingReportCustomSetupDetail
 
         Dim position As Short = 1
         Dim pdtData As DataTable = treeData.PrimaryBand.PrimaryDataTable
-        Dim index As Integer = pdtData.Columns(schBase.FnBase(BaseReportConfigurationSection.BaseFields.SORT_ORDER, False)).Ordinal
+        Dim index As Integer = pdtData.Columns(schBase.FnBase(BaseReportConfigurationSection.BaseFields.Position, False)).Ordinal
 
         For Each row As DataRow In pdtData.Rows
             position = Math.Max(position, CShort(Utilities.ConvHelper.TryShort(row(index), 0) + 1))
@@ -327,9 +327,9 @@ Public Class FrmBillingReportCustomSetupDetail
 
         ' change Font
 
-        Dim fnFontName As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.HDR_FONT_NAME, False)
-        Dim fnFontSize As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.HDR_FONT_SIZE, False)
-        Dim fnFontStyle As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.HDR_FONT_STYLE, False)
+        Dim fnFontName As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Font_Name, False)
+        Dim fnFontSize As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Font_Size, False)
+        Dim fnFontStyle As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Font_Style, False)
 
         Dim uRow As UltraWinGrid.UltraGridRow = uGrid.ActiveRow
 
@@ -383,7 +383,7 @@ Public Class FrmBillingReportCustomSetupDetail
 
     Private Function GetCurrentFont(ByVal uRow As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal schBaseBillingReportConfigurationSection As BaseReportConfigurationSection) As System.Drawing.Font
 
-        Return GetCurrentFont(uRow, schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.HDR_FONT_NAME, False), schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.HDR_FONT_SIZE, False), schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.HDR_FONT_STYLE, False))
+        Return GetCurrentFont(uRow, schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Font_Name, False), schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Font_Size, False), schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Font_Style, False))
 
     End Function
 #End Region
@@ -440,7 +440,7 @@ Public Class FrmBillingReportCustomSetupDetail
     ''' </summary>
     Private Sub SwapPosition(ByVal oldRow As UltraGridRow, ByVal newRow As UltraGridRow, ByVal schBaseBillingReportConfigurationSection As BaseReportConfigurationSection)
 
-        Dim fnBillingReportConfigurationSectionSortOrder As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.SORT_ORDER, False)
+        Dim fnBillingReportConfigurationSectionSortOrder As String = schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Position, False)
 
         Dim oldValue As Object = newRow.Cells(fnBillingReportConfigurationSectionSortOrder).Value
         newRow.Cells(fnBillingReportConfigurationSectionSortOrder).Value = oldRow.Cells(fnBillingReportConfigurationSectionSortOrder).Value
@@ -674,11 +674,11 @@ Public Class FrmBillingReportCustomSetupDetail
 
             ' If the text already matches and a row is linked, the link and the text are left as
             ' they are.
-            If Me.ActiveTextBoxRowContainer Is Nothing OrElse .Text <> Convert.ToString(uRow.Cells(schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.CUSTOM_TEXT, False)).Value) Then
+            If Me.ActiveTextBoxRowContainer Is Nothing OrElse .Text <> Convert.ToString(uRow.Cells(schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Text, False)).Value) Then
                 ' The container is set before .Text is assigned, so the TextChanged raised here
                 ' compares against the new row's own value and writes nothing back.
                 ActiveTextBoxRowContainer = New RowContainer(uRow, schBaseBillingReportConfigurationSection)
-                .Text = Convert.ToString(uRow.Cells(schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.CUSTOM_TEXT, False)).Value)
+                .Text = Convert.ToString(uRow.Cells(schBaseBillingReportConfigurationSection.FnBase(BaseReportConfigurationSection.BaseFields.Text, False)).Value)
             End If
 
         End With
@@ -713,9 +713,9 @@ Public Class FrmBillingReportCustomSetupDetail
 
         Dim ActiveTextBoxRowContainer As RowContainer = Me.ActiveTextBoxRowContainer
 
-        If Me.ActiveTextBoxRowContainer IsNot Nothing AndAlso Convert.ToString(ActiveTextBoxRowContainer.Row.Cells(ActiveTextBoxRowContainer.Schema.FnBase(BaseReportConfigurationSection.BaseFields.CUSTOM_TEXT, False)).Value) <> Me.utxtTextElement.Text Then
+        If Me.ActiveTextBoxRowContainer IsNot Nothing AndAlso Convert.ToString(ActiveTextBoxRowContainer.Row.Cells(ActiveTextBoxRowContainer.Schema.FnBase(BaseReportConfigurationSection.BaseFields.Text, False)).Value) <> Me.utxtTextElement.Text Then
 
-            ActiveTextBoxRowContainer.Row.Cells(ActiveTextBoxRowContainer.Schema.FnBase(BaseReportConfigurationSection.BaseFields.CUSTOM_TEXT, False)).Value = Me.utxtTextElement.Text
+            ActiveTextBoxRowContainer.Row.Cells(ActiveTextBoxRowContainer.Schema.FnBase(BaseReportConfigurationSection.BaseFields.Text, False)).Value = Me.utxtTextElement.Text
 
         End If
 
@@ -737,7 +737,7 @@ Public Class FrmBillingReportCustomSetupDetail
 
             Select Case currentType.Value
 
-                Case Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Text, Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Field
+                Case Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Text_Only, Unique.DTO.Table.BaseReportConfigurationSection.CommonReportElementType.Data_Field_Value
                     Me.LoadTextBox(uRow, schBaseBillingReportConfigurationSection)
 
                 Case Else

@@ -55,9 +55,9 @@ Public Class FrmBuildingConnectionService
         ' ConnectionCode and Side are passed under their own names, which split one terminal's
         ' ranges by connection and side.
         childBand.ParentRowSearchColumns.Add _
-            (New Unique.Utilities.UniqueModelStateItem(buildingCable.Fn(Unique.CAIRS.Common.Schema.View.BuildingCableService.Fields.ConnectionCode)))
+            (New Unique.Utilities.UniqueModelStateItem(buildingCable.Fn(Unique.CAIRS.Common.Schema.View.BuildingCableService.Fields.Start_Path)))
         childBand.ParentRowSearchColumns.Add _
-            (New Unique.Utilities.UniqueModelStateItem(buildingCable.Fn(Unique.CAIRS.Common.Schema.View.BuildingCableService.Fields.Side)))
+            (New Unique.Utilities.UniqueModelStateItem(buildingCable.Fn(Unique.CAIRS.Common.Schema.View.BuildingCableService.Fields.End_Path)))
 
         ' This instance is used only to get field names.
         Dim terminalConnectionPath As New Unique.CAIRS.Common.Schema.View.TerminalConnectionList

@@ -55,11 +55,11 @@ Public Class FrmBuildingFrameDetails
         childBand.ParentRowSearchColumns.Add _
             (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.FrameGUID)))
         childBand.ParentRowSearchColumns.Add _
-            (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.RowBlockGUID)))
+            (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.Row_Number)))
         childBand.ParentRowSearchColumns.Add _
             (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.Connection_Group_GUID)))
         childBand.ParentRowSearchColumns.Add _
-            (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.PinGUID)))
+            (New Unique.Utilities.UniqueModelStateItem(terminalFrameUsage.Fn(Unique.CAIRS.Common.Schema.View.TerminalFrameUsage.Fields.Block_Number)))
 
         Me.GridSearchControl1.BannerImage = My.Resources.Images.Connections_24
         Me.GridSearchControl1.BannerLabelText = "Frames"

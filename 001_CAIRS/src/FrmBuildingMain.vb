@@ -384,7 +384,7 @@ Public Class FrmBuildingMain
         secGroup.AddActionClass(New Unique.CAIRS.Common.Actions.TerminalConnectionPath, "Terminal")
         secGroup.AddActionClass(New Unique.CAIRS.Common.Actions.TerminalFrame, "Frame")
         secGroup.AddActionClass(New Unique.CAIRS.Common.Actions.TerminalBlock, "Frame")
-        secGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.Connectivity, "Path Availability", Unique.DTO.Table.ActionSecurity.ActionTypes.View, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.MDIForm Or Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.DialogForm)
+        secGroup.AddActionItemKey(New Unique.CAIRS.Common.Actions.Connectivity, "Path Availability", Unique.DTO.Table.ActionSecurity.ActionTypes.ListKey, Unique.DTO.Table.ActionSecurity.ActionInterfaceTypes.Basic_Actions)
         FrmActivityLogByRecord.RelatedActionsAdd(secGroup)
         FrmBuildingManageConnectionPaths.RelatedActionsAdd(secGroup)
         Return secGroup

@@ -73,7 +73,7 @@ Public Class FrmBuildingTerminalDetails
 
         ' ReportGridControl exposes its grid as grdPickList, not UltraGrid like the other grid
         ' controls.
-        m_treeConnectivity = New GridTreeController.UniqueGridTreeController(grdConnectivity.grdPickList, uasConnectivity)
+        m_treeConnectivity = New GridTreeController.UniqueGridTreeController(grdConnectivity.grdPickList.UltraGrid, uasConnectivity)
 
         grdConnectivity.GridSearchControl1.BannerLabelText = String.Empty 'Clear out banner text
         grdConnectivity.GridSearchControl1.InitControl(m_treeConnectivity, False)
@@ -141,8 +141,8 @@ Public Class FrmBuildingTerminalDetails
         ' Connection paths are matched on all four of the usage row's Frame, Block, Pin and
         ' Connection_Group values.
         bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Frame_GUID)))
-        bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Block_GUID)))
-        bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Pin_GUID)))
+        bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Block_Number)))
+        bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Row_Number)))
         bandChild.ParentRowSearchColumns.Add(New Unique.Utilities.UniqueModelStateItem(schTerminalFrameUsage.Fn(Common.Schema.View.TerminalFrameUsage.Fields.Connection_Group_GUID)))
         '****************************************************************************************************
 
@@ -171,7 +171,7 @@ Public Class FrmBuildingTerminalDetails
                 Dim strFieldName As String = Common.Schema.View.TerminalFrameList.Fields.BuildingGUID.ToString
                 e.rowManagerForNewRow.UpdateFieldIfFound(strFieldName, GuidFieldValue)
             Case "TerminalFrameUsage"
-                Dim strTerminalGuid As String = Common.Schema.View.TerminalFrameUsage.Fields.Terminal_GUID.ToString
+                Dim strTerminalGuid As String = Common.Schema.View.TerminalFrameUsage.Fields.TerminalGUID.ToString
                 Dim strFrameGuid As String = Common.Schema.View.TerminalFrameUsage.Fields.Frame_GUID.ToString
                 e.rowManagerForNewRow.UpdateFieldIfFound(strTerminalGuid, GuidFieldValue)
                 ' With Option Strict Off this converts the parent's Object value to Guid at run

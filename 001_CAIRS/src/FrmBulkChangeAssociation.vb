@@ -161,7 +161,7 @@ Public Class FrmBulkChangeAssociation
                 ' create a new instance of table everytime to avoid more than 1 dropdown share the same table object.
                 ' otherwise, the ValueMember and DisplayMember will be gone.
                 Dim dtDD As DataTable = dtDropdown.Copy
-                dtDD.TableName = Unique.CAIRS.Common.Display.DropDownTableName(col.ColumnName)
+                dtDD.TableName = Unique.CAIRS.Common.Display.Properties.DropDownTableName(col.ColumnName)
                 ds.Tables.Add(dtDD)
             Next
         End If

@@ -48,7 +48,7 @@ Public Class FrmBulkChangeDetails
 
    Private Sub DoSetTargetCaption(ds As DataSet, schBulkChangeProject As BulkChangeProject)
       Dim dt As DataTable
-      dt = ds.Tables(Properties.DropDownTableName(schBulkChangeProject.Fn(BulkChangeProject.Fields.fldTarget)))
+      dt = ds.Tables(Properties.DropDownTableName(schBulkChangeProject.Fn(BulkChangeProject.Fields.Target)))
       Dim util As New BulkChangeUtil
       Dim r As DataRow
       For i As Int32 = 0 To dt.Rows.Count - 1
@@ -66,7 +66,7 @@ Public Class FrmBulkChangeDetails
 
    Private Shared Sub DoWorkInProgress(ds As DataSet, schBulkChangeProject As BulkChangeProject)
       Dim dt As DataTable
-      dt = ds.Tables(Properties.DropDownTableName(schBulkChangeProject.Fn(BulkChangeProject.Fields.fldOperationType)))
+      dt = ds.Tables(Properties.DropDownTableName(schBulkChangeProject.Fn(BulkChangeProject.Fields.Operation)))
       Dim r As DataRow
       ' Walks backwards so deleting a row cannot shift the index of a row not yet visited.
       For i As Int32 = dt.Rows.Count - 1 To 0 Step -1

@@ -56,7 +56,7 @@ Public Class FrmBulkChangeMain
 
    Public ReadOnly Property TargetKey() As BulkChangeTargetType
       Get
-         Return Me(Unique.CAIRS.Common.Schema.BulkChangeProject.Fields.fldTarget)
+         Return Me(Unique.CAIRS.Common.Schema.BulkChangeProject.Fields.Target)
       End Get
    End Property
 
@@ -212,7 +212,7 @@ Public Class FrmBulkChangeMain
 
       ' When no JSON is stored, the defaults are kept and m_InitialProperties stays Nothing, so
       ' the first CheckForChanges sees a difference and the defaults get saved.
-      Dim properties As String = StringManip.ObjectToCStr(Me(Unique.CAIRS.Common.Schema.BulkChangeProject.Fields.fldProperties))
+      Dim properties As String = StringManip.ObjectToCStr(Me(Unique.CAIRS.Common.Schema.BulkChangeProject.Fields.Properties))
       If Not String.IsNullOrWhiteSpace(properties) Then
          BulkChangeProperties = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Unique.Framework.BulkChange.Model.BulkChangeProperties)(properties)
          SourceDataUtil = New BulkChange.SourceDataUtil(BulkChangeProperties)
@@ -265,7 +265,7 @@ Public Class FrmBulkChangeMain
       ' The result is ignored; the call is made to serialize the current settings into properties.
       CheckForChanges(properties)
       ' Written into the record before the base save so the JSON is stored with it.
-      Me(Unique.CAIRS.Common.Schema.BulkChangeProject.Fields.fldProperties) = properties
+      Me(Unique.CAIRS.Common.Schema.BulkChangeProject.Fields.Properties) = properties
 
       Dim success As Boolean = MyBase.SaveAll(closeAfterSave)
 

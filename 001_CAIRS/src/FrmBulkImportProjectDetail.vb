@@ -152,7 +152,7 @@ Public Class FrmBulkImportProjectDetail
         If Me.IsNewRecord Then
             Dim bulkImportNumber As String =
                 String.Format("{0,7:D7}", Unique.Utilities.Numbers.GenerateRandomNumber(0, 9999999))
-            amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.BulkImportProject.Fields.ImportIdentifier.ToString(), True, False, False) =
+            amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.BulkImportProject.Fields.Import_Project_Identifier.ToString(), True, False, False) =
                 "IMPORT-" & Date.Now.ToString("yyyyMMdd-HHmmss") & "-" & bulkImportNumber
         End If
 
@@ -172,7 +172,7 @@ Public Class FrmBulkImportProjectDetail
 
         ' The previous controller is discarded before a new one is bound to the same grid.
         Unique.Utilities.ObjectHelper.DestroyObject(m_treeImportFile)
-        m_treeImportFile = New ControlUtilities.GridTreeController.UniqueGridTreeController(cntImportFile.grdPickList, setHelper)
+        m_treeImportFile = New ControlUtilities.GridTreeController.UniqueGridTreeController(cntImportFile.grdPickList.UltraGrid, setHelper)
         m_treeImportFile.LoadDataAsync(GuidFieldValue)
     End Sub
 
@@ -220,7 +220,7 @@ Public Class FrmBulkImportProjectDetail
         Me.cntImportPhone.grdPickList.LoadException = Nothing
         Dim havHelper As New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.BulkImportRecord(), Nothing)
         Unique.Utilities.ObjectHelper.DestroyObject(m_treePhoneImport)
-        m_treePhoneImport = New ControlUtilities.GridTreeController.UniqueGridTreeController(cntImportPhone.grdPickList, havHelper)
+        m_treePhoneImport = New ControlUtilities.GridTreeController.UniqueGridTreeController(cntImportPhone.grdPickList.UltraGrid, havHelper)
 
         Dim modelStateList As New List(Of Unique.Utilities.UniqueModelStateItem)
         modelStateList.Add(Unique.Utilities.UniqueModelStateItem.CreateForConstant("GUID", GuidFieldValue))
@@ -317,7 +317,7 @@ Public Class FrmBulkImportProjectDetail
         Dim bulkRecordModel As New ModelState("BulkImportRecord.INSERT.BuildRecords")
         bulkRecordModel.HashTable("GUID") = GuidFieldValue
         bulkRecordModel.HashTable("Select All") = retryFailures
-        bulkRecordModel.HashTable("SearchText") = Me.cntImportPhone.GridSearchControl1(False)
+        bulkRecordModel.HashTable("SearchText") = Me.cntImportPhone.GridSearchControl1.GetSearchString(False)
         WinController.TransferControlAsync(bulkRecordModel, AddressOf BuildStandardSets_Complete, "Building imported data.  Please wait...")
 
     End Sub
@@ -452,7 +452,7 @@ Public Class FrmBulkImportProjectDetail
     ''' </summary>
     Private Sub m_treePhoneImport_AfterRowAdded(sender As Object, e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treePhoneImport.AfterRowAdded
         Dim schemaObj As IBulkImportRecordBase = GetSchemaPhoneImport()
-        e.rowManagerForNewRow.UpdateFieldIfFound(schemaObj.FnImportStatus, BulkImportFile.ImportStatus.Pending)
+        e.rowManagerForNewRow.UpdateFieldIfFound(schemaObj.FnImportStatus, BulkImportFile.ImportStatus.Not_Started)
         e.rowManagerForNewRow.UpdateFieldIfFound(schemaObj.FnBulkImportProjectGUID, Me.GuidFieldValue)
 
         If TypeOf schemaObj Is IBulkImportRecordStandardSet Then
@@ -520,7 +520,7 @@ Public Class FrmBulkImportProjectDetail
     Public Function ImportTypeAllowsSync() As Boolean
         Dim projDto As BulkImportProject.DTOBasic = GetImportProjectDTO()
         Select Case projDto.ImportType
-            Case BulkImportFile.ImportType.BulkStandardSets
+            Case BulkImportProject.ImportType.Standard_Set
                 Return True
         End Select
         Return False
@@ -717,27 +717,27 @@ Public Class FrmBulkImportProjectDetail
 
         Dim projDto As BulkImportProject.DTOBasic = GetImportProjectDTO()
         Select Case projDto.ImportType
-            Case BulkImportFile.ImportType.BulkStandardSets
+            Case BulkImportProject.ImportType.Standard_Set
                 Dim frmStandardSet As New FrmStandardSetMain(Nothing, 0, Nothing)
                 frmStandardSet.ShowForm(importedSetGUID)
 
-            Case BulkImportFile.ImportType.BulkCellPhone
+            Case BulkImportProject.ImportType.Cell_Phone
                 Dim frmCellPhone As New FrmCellPhoneMain(Nothing, 0, Nothing)
                 frmCellPhone.ShowForm(importedSetGUID)
 
-            Case BulkImportFile.ImportType.BulkHardware
+            Case BulkImportProject.ImportType.Hardware
                 Dim frmHardware As New FrmHardwareMain(Nothing, 0, Nothing)
                 frmHardware.ShowForm(importedSetGUID)
 
-            Case BulkImportFile.ImportType.BulkWorkOrder
+            Case BulkImportProject.ImportType.Order_or_Trouble
                 Dim frmWorkOrder As New FrmParent_WorkOrderMain(Nothing, False, Nothing)
                 frmWorkOrder.ShowForm(importedSetGUID)
 
-            Case BulkImportFile.ImportType.BulkCircuit
+            Case BulkImportProject.ImportType.Circuit
                 Dim frmCircuit As New Frm_SettingsCircuitMain(Nothing, 0, Nothing)
                 frmCircuit.ShowForm(importedSetGUID)
 
-            Case BulkImportFile.ImportType.BulkStandardDirectory
+            Case BulkImportProject.ImportType.Standard_Directory
                 Dim frmDir As New FrmStandardDirectoryMain(Nothing, 0, Nothing)
                 frmDir.ShowForm(importedSetGUID)
 

@@ -20,6 +20,9 @@ Imports Unique.DTO
 Imports Unique.DTO.Table
 Imports Unique.Meta
 Imports Unique.Utilities
+Imports Unique.Utilities.ConvHelper
+Imports Unique.Utilities.StringManip
+Imports Unique.Utilities.GuidHelper
 Imports Unique.SwitchAPI.CALTETIX.Support
 Imports Unique.SwitchAPI.CALTETIX.Support.ConfigFile
 Imports System.Speech
@@ -86,7 +89,7 @@ Public Class FrmCALTETIXConfigFileDetail
         ' leave two controllers attached to the same grid.
         ObjectHelper.DestroyObject(Me.m_treeDataEntry)
         Dim actionSet As New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.CALTETIXConfigFileDataEntry, "Data Entry")
-        Me.m_treeDataEntry = New ControlUtilities.GridTreeController.UniqueGridTreeController(Me.cntDataEntry, actionSet)
+        Me.m_treeDataEntry = New ControlUtilities.GridTreeController.UniqueGridTreeController(Me.cntDataEntry.grdPickList.UltraGrid, actionSet)
 
         Me.m_treeDataEntry.GridHeaderClickAction = HeaderClickAction.SortSingle
         Me.m_treeDataEntry.PrimaryBand.AllowAddNewOption = AllowAddNew.FixedAddRowOnTop
@@ -255,7 +258,7 @@ Public Class FrmCALTETIXConfigFileDetail
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
         If Me.IsNewRecord Then
             ' A new file defaults to utf-8 encoding before the entries load.
-            Me(Unique.CAIRS.Common.Schema.CALTETIXConfigFile.Fields.XMLEncoding.ToString, True, False) = "utf-8"
+            Me(Unique.CAIRS.Common.Schema.CALTETIXConfigFile.Fields.CALTETIX_Config_File_XML_Encoding.ToString, True, False) = "utf-8"
         End If
         LoadDataEntryControlAsync()
         InitLiveDataControl()
@@ -286,7 +289,7 @@ Public Class FrmCALTETIXConfigFileDetail
             e.rowManagerForNewRow.UpdateFieldIfFound(schema.FnPosition(False), If(maxRowfromMaxPosition?.Position, 0) + 10)
 
         Catch ex As Exception
-            Me.ShowErrorForm(ex)
+            DisplayMessage.ShowErrorForm(Me, ex)
         End Try
     End Sub
 
@@ -348,7 +351,7 @@ Public Class FrmCALTETIXConfigFileDetail
             Me.ImportConfigFromXMLFile(fileSelected)
 
         Catch ex As Exception
-            Me.ShowErrorForm(ex)
+            DisplayMessage.ShowErrorForm(Me, ex)
         End Try
     End Sub
 
@@ -390,8 +393,8 @@ Public Class FrmCALTETIXConfigFileDetail
             Me.m_skipPreview = True
             parseResult = ConfigParser.ParseFromFile(fileSelected)
             ' The file name is taken from the parsed root tag.
-            Me(Unique.CAIRS.Common.Schema.CALTETIXConfigFile.Fields.FileName.ToString, True, False) = parseResult.Config.FileDTO.RootTag
-            Me(Unique.CAIRS.Common.Schema.CALTETIXConfigFile.Fields.XMLEncoding.ToString, True, False) = parseResult.Config.FileDTO.CALTETIXConfigFileXMLEncoding
+            Me(Unique.CAIRS.Common.Schema.CALTETIXConfigFile.Fields.Root_Tag.ToString, True, False) = parseResult.Config.FileDTO.RootTag
+            Me(Unique.CAIRS.Common.Schema.CALTETIXConfigFile.Fields.CALTETIX_Config_File_XML_Encoding.ToString, True, False) = parseResult.Config.FileDTO.CALTETIXConfigFileXMLEncoding
 
             Dim ds = Unique.CoreBase.DTO.Transfer.To.CreateDataSet(parseResult.Config.DataEntryList)
             Dim tbl = ds.Tables(0)
@@ -418,7 +421,7 @@ Public Class FrmCALTETIXConfigFileDetail
             Me.UpdatePreview()
 
         Catch ex As Exception
-            Me.ShowErrorForm(ex)
+            DisplayMessage.ShowErrorForm(Me, ex)
         Finally
             Me.m_skipPreview = False
         End Try
@@ -468,7 +471,7 @@ Public Class FrmCALTETIXConfigFileDetail
         Catch ex As Exception
             Dim strMsg As String = "Could not resolve dropdown for selected comparison data source."
             Dim nstex As New ApplicationException(strMsg, ex)
-            Me.ShowErrorForm(nstex)
+            DisplayMessage.ShowErrorForm(Me, nstex)
         End Try
     End Sub
 

@@ -98,9 +98,9 @@ Partial Public Class FrmCallPickupGroupMain
         ' The group is registered as an Added row, so the dialog looks for an install script and
         ' identifies the group by its GroupName field.
         tmp.ScriptParameters1.AddScriptToCollection(Schema.CallPickUpGroup.TblName, Schema.SwitchScriptTableAssoc.DataRowState.Added, m_switchGUID,
-                                                    0, 0, Unique.DTO.Table.SetTypeButton.ButtonType.None,
+                                                    0, 0, Unique.DTO.Table.SetTypeButton.ButtonType.Standard,
                                                     Schema.CallPickUpGroup.TblName,
-                                                    Schema.CallPickUpGroup.Fields.GroupName.ToString(),
+                                                    Schema.CallPickUpGroup.Fields.Call_Pickup_Name.ToString(),
                                                     True, Nothing, 0)
 
         ' Nothing means no script matched this table and row state. The user is told, and nothing

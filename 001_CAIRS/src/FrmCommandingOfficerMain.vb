@@ -85,7 +85,7 @@ Public Class FrmCommandingOfficerMain
     Private Sub ShowSubscribers()
         ' Built and loaded once, so later clicks show the same data without reloading.
         If (Me.m_frmSubscribers Is Nothing) Then
-            Me.m_frmSubscribers = New FrmGenericListDetails(New ControlUtilities.Generic.UniqueActionSet("CommandingOfficer.LIST.Managed", Nothing, Nothing, Nothing, Nothing, "Managed Subscribers"))
+            Me.m_frmSubscribers = New FrmGenericListDetails(New ControlUtilities.Generic.UniqueActionSet("CommandingOfficer.LIST.Managed", Nothing, Nothing, Nothing, Nothing, "Managed Subscribers"), False, True)
 
             ' Set as an MDI child before its data loads and before it is shown.
             Me.m_frmSubscribers.MdiParent = Me
@@ -129,7 +129,7 @@ Public Class FrmCommandingOfficerMain
     Private Sub ShowSites()
 
         If (Me.m_frmSiteList Is Nothing) Then
-            Dim helper As New Common.Helpers.Action.Site.DirectActionAssociation(Common.Schema.Site.Fields.Y_UTM_from_Geog_N_S)
+            Dim helper As New Common.Helpers.Action.Site.DirectActionAssociation(Common.Schema.Site.Fields.CommandingOfficerGUID)
 
             Me.m_frmSiteList = New FrmGenericSiteListAssoc(helper)
             Me.m_frmSiteList.MdiParent = Me

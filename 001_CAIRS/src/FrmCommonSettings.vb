@@ -86,9 +86,9 @@ Partial Public Class FrmCommonSettings
 	Private Sub m_UltraGrid_BeforeCellActivate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) Handles m_ultraGrid.BeforeCellActivate
 
 		Select Case e.Cell.Column.Key
-			Case View.SwitchGlobalSettingsDetailed.Fields.InitialValue.ToString
+			Case Unique.CAIRS.Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.InitialValue.ToString
 
-				Dim settingDataType As Object = e.Cell.Row.Cells(View.SwitchGlobalSettingsDetailed.Fields.DataType.ToString).Value
+				Dim settingDataType As Object = e.Cell.Row.Cells(Unique.CAIRS.Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.DataType.ToString).Value
 
 				If settingDataType Is System.DBNull.Value Then
 					GoTo Exit_Public_m_UltraGrid_BeforeCellActivate
@@ -139,10 +139,10 @@ Exit_Public_m_UltraGrid_BeforeCellActivate:
 		Dim rowEnum As RowEnumerator = m_frmList.TreeController.m_ultraGridControl.Rows.GetEnumerator
 		While rowEnum.MoveNext
 			Dim row As UltraGridRow = rowEnum.Current
-			Dim settingDescription As String = CType(row.Cells(View.SwitchCommonSettingsDetailed.Fields.Description.ToString).Value, String)
+			Dim settingDescription As String = CType(row.Cells(Unique.CAIRS.Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Description.ToString).Value, String)
 			Dim defaultValue As String = Me.GetDefaultInitialValue(settingDescription)
 			If defaultValue <> "" Then
-				row.Cells(View.SwitchCommonSettingsDetailed.Fields.CommonValue.ToString).Value = defaultValue
+				row.Cells(Unique.CAIRS.Common.Schema.View.SwitchCommonSettingsDetailed.Fields.CommonValue.ToString).Value = defaultValue
 			End If
 
 		End While

@@ -210,7 +210,7 @@ Public Class FrmConfigurationPackageMain
         Call MyBase.ShowForm_SetOtherDefaultFieldValues()
 
         ' New records take the product type of the list that opened this window.
-        Me.m_frmDetails(Schema.ConfigurationPackage.Fields.ProductGroupCode.ToString(), False, False) = m_displayOption
+        Me.m_frmDetails(Schema.ConfigurationPackage.Fields.Package_Type.ToString(), False, False) = m_displayOption
     End Sub
 
     Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails

@@ -16,7 +16,7 @@ Public Class FrmConfiguredItemAccountEquipmentDetail
     End Sub
 
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
-        Dim enteredItemType As BT.ItemType = CType(CByte(Me.Item(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Type.ToString, True, False)), BT.ItemType)
+        Dim enteredItemType As BT.ItemType = CType(CByte(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Type.ToString, True, False)), BT.ItemType)
 
         If (UseAccountManagement(enteredItemType)) Then
             If enteredItemType = BT.ItemType.Call Then
@@ -146,7 +146,7 @@ Public Class FrmConfiguredItemAccountEquipmentDetail
         If Me.UsingEnhancedCustomerCodes Then
             Return False
         End If
-        Return Unique.Framework.Billing.Dynamic.CustomerCodeItemTypes.CheckUseAccountManagement(itemType)
+        Return New Unique.CAIRS.Common.Schema.BilledAssignment().ItemTypeHasAccountManagement(itemType)
     End Function
 
     Private Function UseCustomerCodeByType(ByVal itemType As BT.ItemType) As Boolean
@@ -214,7 +214,7 @@ Public Class FrmConfiguredItemAccountEquipmentDetail
     ''' ItemNumberorName instead.
     ''' </summary>
     Private Sub cntAccountsForCalls_BeforeLoadCallAccounts(ByVal sender As Object, ByVal e As BeforeLoadCallAccountsEventArgs) Handles cntAccountsForCalls.BeforeLoadCallAccounts
-        Dim dirnum As String = CStr(Me.Item(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Number.ToString, True, False))
+        Dim dirnum As String = CStr(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Number.ToString, True, False))
         e.LstNumbersToLoad.Add(New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo() With _
                                {.DirectoryNumber = dirnum, _
                                 .IsPrimaryListing = True})

@@ -58,10 +58,10 @@ Public Class FrmConfiguredItemAccountEquipmentMain
     Private Sub LoadConfiguredItemRelatedRecordGuid()
         ' The item type is read from the current detail row as a byte. Trouble tickets are looked
         ' up by name through a pick list instead of by a record GUID.
-        Dim itemType As BilledAssignmentTable.ItemType = CType(CByte(m_frmDetails.FieldValue(BilledAssignment.Fields.ItemType.ToString, True, False)), BilledAssignmentTable.ItemType)
-        If itemType = BilledAssignmentTable.ItemType.Trouble_Ticket Then
+        Dim itemType As BilledAssignmentTable.ItemType = CType(CByte(m_frmDetails.CurrentFieldValue(BilledAssignment.Fields.ItemType.ToString, True, False)), BilledAssignmentTable.ItemType)
+        If itemType = BilledAssignmentTable.ItemType.CallNumber Then
             Dim pickList As New FrmCallNumberRelatedRecordPickListMain()
-            pickList.ShowForm(m_frmDetails.FieldValue(BilledAssignment.Fields.Name.ToString, True, False).ToString())
+            pickList.ShowForm(m_frmDetails.CurrentFieldValue(BilledAssignment.Fields.Name.ToString, True, False).ToString())
         Else
             ' Every other type needs a server lookup to turn the assignment GUID into the GUID of
             ' the related record.
@@ -96,23 +96,23 @@ Public Class FrmConfiguredItemAccountEquipmentMain
                     Case BilledAssignmentTable.ItemType.Network_Device
                         Dim frm As New FrmNetworkDeviceMain(Nothing, 0L, Nothing)
                         frm.ShowForm(relatedRecordGuid)
-                    Case BilledAssignmentTable.ItemType.Set
+                    Case BilledAssignmentTable.ItemType.SetMain
                         ' Sets open through a helper that loads the data it needs first. The set
                         ' is shown only when that load returns True.
                         Dim helper As New FrmSetManagementList.EditRecordHelper
                         If helper.LoadDataNeededForShow(relatedRecordGuid, Me) Then
                             helper.ShowSetRecordFromSettings(Nothing)
                         End If
-                    Case BilledAssignmentTable.ItemType.Cell_Phone
+                    Case BilledAssignmentTable.ItemType.Old_Cell_Phone
                         Dim frm As New FrmCellPhoneMain(Nothing, 0L, Nothing)
                         frm.ShowForm(relatedRecordGuid)
-                    Case BilledAssignmentTable.ItemType.Segment
+                    Case BilledAssignmentTable.ItemType.Circuit_Segment
                         Dim frm As New Frm_SettingsSegmentMain(Nothing, 0L, Nothing, Nothing)
                         frm.ShowForm(relatedRecordGuid)
                     Case BilledAssignmentTable.ItemType.General_Task
                         Dim frm As New frmGeneralTaskMain(Nothing, 0L, Nothing)
                         frm.ShowForm(relatedRecordGuid)
-                    Case BilledAssignmentTable.ItemType.Work_Order
+                    Case BilledAssignmentTable.ItemType.Order_or_Trouble
                         ' A work order needs the "Trouble Ticket" flag from the lookup result. If
                         ' the flag is missing or unreadable, it defaults to False.
                         Dim isTroubleTicket As Boolean = ConvHelper.TryBoolean(e.TransferCommand.ModelState.HashTable("Trouble Ticket"), False)
@@ -121,7 +121,7 @@ Public Class FrmConfiguredItemAccountEquipmentMain
                     Case BilledAssignmentTable.ItemType.Subscriber
                         Dim frm As New FrmSubscriberMain(Nothing, 0L, Nothing)
                         frm.ShowForm(relatedRecordGuid)
-                    Case BilledAssignmentTable.ItemType.Unit_Organization
+                    Case BilledAssignmentTable.ItemType.Organization
                         Dim frm As New FrmBasicOrganizationMain(Nothing, Nothing)
                         frm.ShowForm(relatedRecordGuid)
                     Case BilledAssignmentTable.ItemType.Customer_Code
@@ -130,7 +130,7 @@ Public Class FrmConfiguredItemAccountEquipmentMain
                     Case BilledAssignmentTable.ItemType.Hardware
                         Dim frm As New FrmHardwareMain(Nothing, 0L, Nothing)
                         frm.ShowForm(relatedRecordGuid)
-                    Case BilledAssignmentTable.ItemType.Standard_Set
+                    Case BilledAssignmentTable.ItemType.Standard_Set_Device
                         Dim frm As New FrmStandardSetMain(Nothing, 0L, Nothing)
                         frm.ShowForm(relatedRecordGuid)
                     Case BilledAssignmentTable.ItemType.Bulk_Import_Project

@@ -54,8 +54,8 @@ Public Class FrmConnectionBuildingService
         connNumBandServerSummaryLevel.BandCaption = "Connection Path Ranges"
         connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.TerminalGUID), "GUID"))
         connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.ConnectionGUID), "ConnectionGUID"))
-        connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.TermAppearance)))
-        connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.OE_ConnectionNumber)))
+        connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.Start_Path)))
+        connNumBandServerSummaryLevel.ParentRowSearchColumns.Add(New UniqueModelStateItem(bldgCableSvc.Fn(BuildingCableService.Fields.End_Path)))
 
         Dim termConnView As New TerminalConnectionList()
 

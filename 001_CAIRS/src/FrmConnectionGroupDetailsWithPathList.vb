@@ -94,12 +94,12 @@ Public Class FrmConnectionGroupDetailsWithPathList
         ' Any previous controller is destroyed before a new one is bound to the same grid, so
         ' reloading does not stack controllers on grdConnectionSequence.
         ObjectHelper.DestroyObject(m_treeLocation)
-        m_treeLocation = New UniqueGridTreeController(Me.grdConnectionSequence, New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.ConnectionGroupRun, "Connection Run"))
+        m_treeLocation = New UniqueGridTreeController(Me.grdConnectionSequence.UltraGrid, New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.ConnectionGroupRun, "Connection Run"))
         m_treeLocation.UseLoadOnDemand = False
 
         bandConnectionSeq = m_treeLocation.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.ConnectionGroupSequence, "Location Sequence"), False)
         ' Location rows are matched to their run through ConnectionGroupRunGUID.
-        bandConnectionSeq.ParentRowSearchColumns.Add(UniqueModelStateItem.CreateForParentColumn(Unique.CAIRS.Common.Schema.ConnectionGroupRun.Fields.ConnectionGroupRunGUID.ToString))
+        bandConnectionSeq.ParentRowSearchColumns.Add(UniqueModelStateItem.CreateForParentColumn(Unique.CAIRS.Common.Schema.ConnectionGroupRun.Fields.GUID.ToString))
 
         m_treeLocation.LoadDataAsync(detailRecordGuid)
     End Sub
@@ -194,7 +194,7 @@ Public Class FrmConnectionGroupDetailsWithPathList
 
             ' A new location is refused while the tree holds unsaved edits, so the added row is
             ' not mixed into an edit in progress.
-            If m_treeLocation.HasChanges(False) Then
+            If m_treeLocation.HasChanges Then
                 DisplayMessage.Show("Please complete edits to location information before proceeding.")
                 Return
             End If

@@ -157,11 +157,11 @@ Public Class FrmConnectionManagePathRange
             ' Keys and lookup names are dropped so they are never shown or edited. Columns that
             ' are not present are skipped.
             LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionGroupGUID, False))
-            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionPathGUID, False))
-            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionID, False))
-            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionCategoryName, False))
-            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionMeansCategoryName, False))
-            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionStatusName, False))
+            LoadInitialData_RemoveColumnFromTable(dtInsert, m_scp.Fn(View.ConnectionPathWithAssignment.Fields.GUID, False))
+            LoadInitialData_RemoveColumnFromTable(dtInsert, "ConnectionID")
+            LoadInitialData_RemoveColumnFromTable(dtInsert, "ConnectionCategoryName")
+            LoadInitialData_RemoveColumnFromTable(dtInsert, "ConnectionMeansCategoryName")
+            LoadInitialData_RemoveColumnFromTable(dtInsert, "ConnectionStatusName")
 
             ' Only the name, type, MaxLength and caption are copied. The new table has no rows,
             ' constraints or non-null rules, so every field can be left empty.
@@ -177,10 +177,10 @@ Public Class FrmConnectionManagePathRange
             ' SaveChanges reads a null as "leave this field unchanged".
             If m_actionType = EnumActionType.AddRange Then
                 Dim newRow As DataRow = dtWithSchemaOnly.NewRow
-                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionRangeStart, False)) = True
-                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionRangeEnd, False)) = False
-                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionRangeStep, False)) = False
-                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.ConnectionMaxPathOccurance, False)) = False
+                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.Working, False)) = True
+                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.Reserved, False)) = False
+                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.[Protected], False)) = False
+                newRow.Item(m_scp.Fn(View.ConnectionPathWithAssignment.Fields.Loaded, False)) = False
                 dtWithSchemaOnly.Rows.Add(newRow)
             Else
                 dtWithSchemaOnly.Rows.Add(dtWithSchemaOnly.NewRow)  'If modifying then add a new row so that changes may be detected if necessary
@@ -261,7 +261,7 @@ Public Class FrmConnectionManagePathRange
         ' overwritten, and for Delete it still carries the validated range.
         If m_actionType = EnumActionType.AddRange AndAlso dsToSave.Tables(0).Rows.Count = 0 Then
             drInsertDisplay = dsToSave.Tables(0).NewRow
-            drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.ConnectionGroupKey)) = m_connectionGuid
+            drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.GUID)) = m_connectionGuid
             drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.Start_Path)) = range.StartValue
             drInsertDisplay(scv.Fn(View.ConnectionGroupPathRange.Fields.End_Path)) = range.EndValue
             dsToSave.Tables(0).Rows.Add(drInsertDisplay)

@@ -76,9 +76,9 @@ Public Class FrmConsolidateNumberPlansDetails
 
     Private Sub SelectCellUpdated(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs)
         ' Only the uxlogonid column is checked, and a DBNull cell is left as it is.
-        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.User.Fields.uxlogonid.ToString Then
+        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.User.Fields.Email_Address.ToString Then
             If e.Cell.Value IsNot System.DBNull.Value Then
-                If Not ValidateEmailAddress(e.Cell.Value.ToString()) Then
+                If Not StringManip.ValidateEmailAddress(e.Cell.Value.ToString()) Then
                     MsgBox("Email entered is invalid")
                     ' An invalid address is cleared back to DBNull after the message, not kept in
                     ' the cell.
@@ -100,7 +100,7 @@ Public Class FrmConsolidateNumberPlansDetails
             Dim itemGUID As Guid = itemSelected.npGUID
             Dim itemName As String = itemSelected.npName
             Try
-                If Not itemGUID.IsGuidEmpty() Then
+                If Not IsGuidEmpty(itemGUID) Then
                     m_modState = New ModelState("NumberPlan.SELECT")
                     m_modState.HashTable.Add("GUID", itemGUID)
                     MasterGUID = itemGUID
@@ -121,7 +121,7 @@ Public Class FrmConsolidateNumberPlansDetails
             Dim itemGUID As Guid = itemSelected.npGUID
             Dim itemName As String = itemSelected.npName
             Try
-                If Not itemGUID.IsGuidEmpty() Then
+                If Not IsGuidEmpty(itemGUID) Then
                     m_modState = New ModelState("NumberPlan.SELECT")
                     m_modState.HashTable.Add("GUID", itemGUID)
                     DissolveGUID = itemGUID
@@ -148,7 +148,7 @@ Public Class FrmConsolidateNumberPlansDetails
             Return m_MasterGUID
         End Get
         Set(value As Guid)
-            m_MasterGUID = value.ObjectToGuid()
+            m_MasterGUID = GuidHelper.ObjectToGuid(value)
         End Set
     End Property
     Private m_DissolveGUID As Guid
@@ -157,7 +157,7 @@ Public Class FrmConsolidateNumberPlansDetails
             Return m_DissolveGUID
         End Get
         Set(value As Guid)
-            m_DissolveGUID = value.ObjectToGuid()
+            m_DissolveGUID = GuidHelper.ObjectToGuid(value)
         End Set
     End Property
     ''' <summary>
@@ -175,7 +175,7 @@ Public Class FrmConsolidateNumberPlansDetails
                 Return npName
             End Get
             Set(ByVal value As String)
-                npName = value.ObjectToCStr()
+                npName = StringManip.ObjectToCStr(value)
             End Set
         End Property
         Public Property Key() As Guid
@@ -183,7 +183,7 @@ Public Class FrmConsolidateNumberPlansDetails
                 Return npGUID
             End Get
             Set(ByVal value As Guid)
-                npGUID = value.ObjectToGuid
+                npGUID = GuidHelper.ObjectToGuid(value)
             End Set
         End Property
     End Class

@@ -216,7 +216,7 @@ Public Class FrmCurrencyExchangeRateDetail
         ' Each new rate row is tied to this currency. Its direction comes from the currency's
         ' default, with To_System_Currency passed as the fallback.
         e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.CurrencyExchangeRateDetail.Fields.Currency_Exchange_Rate_GUID.ToString, Me.GuidFieldValue)
-        Dim defaultDirection As ConversionDirection = ConversionDirection.To_System_Currency
+        Dim defaultDirection As ConversionDirection = ConversionDirection.System_to_Foreign
         e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.CurrencyExchangeRateDetail.Fields.Conversion_Direction.ToString, ConvHelper.TryByte(Me(Common.Schema.CurrencyExchangeRateMain.Fields.Default_Conversion_Direction.ToString), CByte(defaultDirection)))
     End Sub
 
@@ -372,8 +372,8 @@ Public Class FrmCurrencyExchangeRateDetail
         Dim dt As DataTable = ds.Tables(Properties.DropDownTableName(fieldName))
         dt.Clear()
 
-        dropTable.AddToTable(dt, ConversionDirection.To_System_Currency, strSystemCurrency & " to " & strForeignCurrency & " (system to foreign)")
-        dropTable.AddToTable(dt, ConversionDirection.To_Foreign_Currency, strForeignCurrency & " to " & strSystemCurrency & " (foreign to system)")
+        dropTable.AddToTable(dt, ConversionDirection.System_to_Foreign, strSystemCurrency & " to " & strForeignCurrency & " (system to foreign)")
+        dropTable.AddToTable(dt, ConversionDirection.Foreign_to_System, strForeignCurrency & " to " & strSystemCurrency & " (foreign to system)")
 
         dt.AcceptChanges()
 
@@ -410,7 +410,7 @@ Public Class FrmCurrencyExchangeRateDetail
             Dim direction As ConversionDirection = CType(exchangeRate.ConversionDirection, ConversionDirection)
 
             Dim strMessage As String = "For an exchange rate of " & exchangeRate.ExchangeRate.ToString & ", "
-            If direction = ConversionDirection.To_System_Currency Then
+            If direction = ConversionDirection.System_to_Foreign Then
                 Dim foreignValue As Decimal = 1
                 strMessage &= BuildExampleEquation(convExchangeRate.ConvertForeignCurrencyToSystem(foreignValue), systemFormat, foreignValue, foreignFormat)
 

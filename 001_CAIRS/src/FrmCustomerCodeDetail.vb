@@ -111,9 +111,9 @@ Public Class FrmCustomerCodeDetail
         m_treeRelatedNumbers.PrimaryBand.AllowAddNewOption = Infragistics.Win.UltraWinGrid.AllowAddNew.Yes
 
         ' Retrieve the data & fill the tree.
-        Dim baRelatedNumbers As New Schema.BilledAssignment
+        Dim baRelatedNumbers As New BilledAssignment
         Dim sgRelatedNumbers As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
-        sgRelatedNumbers.AddItemToSearch(New Utilities.Search.Item(baRelatedNumbers.Fn(Schema.BilledAssignment.Fields.GuidBilledNameOrNumber, False), "=", detailRecordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+        sgRelatedNumbers.AddItemToSearch(New Utilities.Search.Item(baRelatedNumbers.Fn(BilledAssignment.Fields.GuidBilledNameOrNumber, False), "=", detailRecordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
         Dim lstModelState As New List(Of Utilities.UniqueModelStateItem)
         lstModelState.Add(Utilities.UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", sgRelatedNumbers))
@@ -143,7 +143,7 @@ Public Class FrmCustomerCodeDetail
     ''' That link is what moves a number from unassigned to related.
     ''' </summary>
     Private Sub m_treeRelatedNumbers_SaveDataAfterCreateChildModelState(ByVal sender As Object, ByVal e As Utilities.ModelEventArgs) Handles m_treeRelatedNumbers.SaveDataAfterCreateChildModelState
-        e.ModelState.HashTable(Schema.BilledAssignment.Fields.GuidBilledNameOrNumber.ToString()) = Me.m_guidDetails
+        e.ModelState.HashTable(BilledAssignment.Fields.GuidBilledNameOrNumber.ToString()) = Me.m_guidDetails
     End Sub
 #End Region
 

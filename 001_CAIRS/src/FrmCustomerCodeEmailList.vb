@@ -39,7 +39,7 @@ Public Class FrmCustomerCodeEmailList
     Private Sub TreeController_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs)
         ' Each new row gets this form's SearchGuid in that field, tying the recipient to the
         ' customer being listed.
-        e.rowManagerForNewRow.UpdateFieldIfFound(CustomerCodeEmailSendTo.Fields.CustomerCodeEmailSendToId.ToString(), Me.SearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.CustomerCodeEmailSendTo.Fields.CustomerCodeGUID.ToString(), Me.SearchGuid)
     End Sub
 
     Private Sub TreeController_AfterCellDataUpdated(sender As Object, e As Infragistics.Win.UltraWinDataSource.CellDataUpdatingEventArgs)

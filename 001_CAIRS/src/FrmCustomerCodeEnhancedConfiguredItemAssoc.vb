@@ -224,7 +224,7 @@ Public Class FrmCustomerCodeEnhancedConfiguredItemAssoc
 
     Private Sub TreeController_SaveDataAfterCreateChildModelState(ByVal sender As Object, ByVal e As ModelEventArgs)
         ' Every child record created at save time gets this form's SearchGuid as its parent.
-        e.ModelState.HashTable(Schema.CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeBillingParentGUID.ToString()) = Me.SearchGuid
+        e.ModelState.HashTable(Schema.CustomerCodeBilledAssignmentAssoc.Fields.CustomerCodeGUID.ToString()) = Me.SearchGuid
     End Sub
 
     Private Sub TreeController_AfterSaveData(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterSaveDataEventArgs)
@@ -250,7 +250,7 @@ Public Class FrmCustomerCodeEnhancedConfiguredItemAssoc
     Private Sub TreeController_BeforeCellDataUpdated(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinDataSource.CellDataUpdatingEventArgs)
         ' Only AssignedEndTime edits pass through AppendEndOfDayTimeBeforeUpdate. Other columns
         ' are not touched.
-        If e.Column.Key = Schema.CustomerCodeBilledAssignmentAssoc.Fields.AssignedEndTime.ToString() Then
+        If e.Column.Key = Schema.CustomerCodeBilledAssignmentAssoc.Fields.Billing_End_Date.ToString() Then
             CAIRS.ControlUtilities.WinGridUtility.UltraGridHelper.AppendEndOfDayTimeBeforeUpdate(sender, e)
         End If
     End Sub
@@ -356,7 +356,7 @@ Public Class FrmCustomerCodeEnhancedConfiguredItemAssoc
         End If
 
         Dim sourceRow As DataRow = e.RowManager.RelatedDataRow
-        Dim dataRowGuid As Guid = GuidHelper.ObjectToGuid(sourceRow(Schema.Behavior.Configured_Item_By_BranchUserInput.Fields.BranchPortIfaceGUID.ToString()))
+        Dim dataRowGuid As Guid = GuidHelper.ObjectToGuid(sourceRow("GUID"))
         ' HashSet.Add returns False for a GUID already in the set. The set is recreated on every
         ' search load, so duplicates are caught only within one load of the search grid.
         If Not Me.m_hsAdded.Add(dataRowGuid) Then
@@ -369,17 +369,17 @@ Public Class FrmCustomerCodeEnhancedConfiguredItemAssoc
         If newRow Is Nothing Then Exit Sub
         ' The parent is always this form's SearchGuid. The loop below skips the source's parent
         ' column so that it cannot overwrite this value.
-        newRow.UpdateFieldIfFound(objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.CustomerCodeBillingParentGUID, False), Me.SearchGuid)
+        newRow.UpdateFieldIfFound(objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.CustomerCodeGUID, False), Me.SearchGuid)
 
         For Each column As System.Data.DataColumn In sourceRow.Table.Columns
             ' The source "GUID" column is stored as CurrentRelatedGUID and is not copied by name.
             If column.ColumnName = "GUID" Then
-                newRow.UpdateFieldIfFound(objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.CurrentRelatedGUID, False), sourceRow(column))
-            ElseIf column.ColumnName = objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.CustomerCodeBillingParentGUID, False) Then
+                newRow.UpdateFieldIfFound(objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.BilledAssignmentGUID, False), sourceRow(column))
+            ElseIf column.ColumnName = objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.CustomerCodeGUID, False) Then
                 'ignore key
             ElseIf column.ColumnName = objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.BilledAssignmentGUID, False) Then
                 'skip over the assignment id because this is used as the base record key when dealing with related items.
-            ElseIf column.ColumnName = objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.AssignmentStartTime, False) Then
+            ElseIf column.ColumnName = objView.Fn(Schema.View.CustomerCodeBilledAssignmentAssocEditView.Fields.Billing_Start_Date, False) Then
                 'skip over the assign date because it throws a time error on the add a related number.
             Else
                 newRow.UpdateFieldIfFound(column.ColumnName, sourceRow(column))

@@ -395,10 +395,10 @@ Public Class FrmCustomerCodeEnhancedMain
             frm = New FrmGenericListDetails(New ControlUtilities.Generic.UniqueActionSet("CustomerCodeRelatedOrderTrouble.LIST", Nothing, Nothing, Nothing, Nothing, If(isTrouble, "Trouble", "Order")), True, True)
             frm.MdiParent = Me
 
-            Dim wo As New WorkOrderMain()
-            Dim wosg As New Search.Group(Search.SearchOperator.AndOp)
-            wosg.AddItemToSearch(New Search.Item(wo.Fn(WorkOrderMain.Fields.BILLCODE_GUID), "=", Me.GuidFieldValue, DbType.Guid, constants.DefaultSearchItemValue))
-            wosg.AddItemToSearch(New Search.Item(wo.Fn(WorkOrderMain.Fields.ISTROUBLE), "=", isTrouble, DbType.Boolean, constants.DefaultSearchItemValue))
+            Dim wo As New Unique.CAIRS.Common.Schema.WorkOrderMain()
+            Dim wosg As New Search.Group(Search.SearchOperator.AND)
+            wosg.AddItemToSearch(New Search.Item(wo.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.CustomerCodeGUID), "=", Me.GuidFieldValue, DbType.Guid))
+            wosg.AddItemToSearch(New Search.Item(wo.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean))
 
             Dim paramList As New List(Of UniqueModelStateItem)
             paramList.Add(UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", wosg))
@@ -436,7 +436,7 @@ Public Class FrmCustomerCodeEnhancedMain
     End Sub
 
     Private Sub AfterRowAdded_TCOGroup(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs)
-        e.rowManagerForNewRow.UpdateFieldIfFound(TCOCustomerCodeAssoc.Fields.BillingCustomerCodeId.ToString(), Me.GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.TCOCustomerCodeAssoc.Fields.CustomerCodeGUID.ToString(), Me.GuidFieldValue)
     End Sub
 
     Private Sub ShowConfiguredItems()

@@ -109,7 +109,7 @@ Public Class FrmCustomerCodeMain
             Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
             ' Orders and troubles use the same action. Only the IsTrouble flag and the caption
             ' tell them apart.
-            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.CustomerCode), "=", Me.GuidFieldValue, DbType.Guid))
+            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.CustomerCodeGUID), "=", Me.GuidFieldValue, DbType.Guid))
             searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m.Fn(Unique.CAIRS.Common.Schema.WorkOrderMain.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean))
             Dim stateItem As New List(Of Unique.Utilities.UniqueModelStateItem)
             stateItem.Add(Unique.Utilities.UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", searchGroup))

@@ -17,7 +17,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
     'tree Section
     Private m_treeSection As UniqueGridTreeController
     Private m_selectedSectionRow As UniqueRowManager
-    Private m_selectedSectionDTO As DynamicBillingCustomReportSection.DTOBasic
+    Private m_selectedSectionDTO As Unique.DTO.Table.DynamicBillingCustomReportSection.DTOBasic
 
     'tree Element
     Private m_dictElement As Dictionary(Of Guid, Unique.Utilities.ModelState)
@@ -132,7 +132,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
 
                 Dim rowManager As UniqueRowManager = m_treeElement.AddRow()
 
-                rowManager.UpdateFieldIfFound(DynamicBillingCustomReportElement.Fields.Element_Label_Text.ToString(), item)
+                rowManager.UpdateFieldIfFound(DynamicBillingCustomReportElement.Fields.Element_Heading.ToString(), item)
                 ' Each heading is finalized as its own row before the next is added.
                 rowManager.FinalizeAdd(True)
 
@@ -147,7 +147,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
 
     Private Sub FileInfo_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs)
         ' New file name rows belong to the report being edited and start not fixed size.
-        e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportFileInfo.Fields.CUSTOM_ID.ToString(), GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportFileInfo.Fields.DynamicBillingCustomReportMainGUID.ToString(), GuidFieldValue)
         e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportFileInfo.Fields.IsFixedSize.ToString(), False)
         SetNextPosition(m_treeFileInfo, e.rowManagerForNewRow, DynamicBillingCustomReportFileInfo.Fields.Position.ToString())
     End Sub
@@ -195,7 +195,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
     Private Sub Section_AfterCellDataUpdated(sender As Object, e As Infragistics.Win.UltraWinDataSource.CellDataUpdatingEventArgs)
         'when section changes
         'update elements
-        If Not String.Equals(e?.Column?.Key, DynamicBillingCustomReportSection.Fields.SectionDataSource.ToString()) Then Return
+        If Not String.Equals(e?.Column?.Key, DynamicBillingCustomReportSection.Fields.Section_Data_Source.ToString()) Then Return
         LoadElementAsync(True)
     End Sub
 
@@ -216,7 +216,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
     End Sub
 
     Private Sub Section_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs)
-        e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportSection.Fields.CUSTOM_ID.ToString(), GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportSection.Fields.DynamicBillingCustomReportMainGUID.ToString(), GuidFieldValue)
         SetNextPosition(m_treeSection, e.rowManagerForNewRow, DynamicBillingCustomReportSection.Fields.Position.ToString())
     End Sub
 
@@ -279,7 +279,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
         End If
 
         'only do the rest of this if the selectedSectionID changes
-        Dim selectedSectionDTO As DynamicBillingCustomReportSection.DTOBasic = [From].DataRow(Of DynamicBillingCustomReportSection.DTOBasic)(m_selectedSectionRow.RelatedDataRow)
+        Dim selectedSectionDTO As Unique.DTO.Table.DynamicBillingCustomReportSection.DTOBasic = [From].DataRow(Of Unique.DTO.Table.DynamicBillingCustomReportSection.DTOBasic)(m_selectedSectionRow.RelatedDataRow)
 
         ' Row or cell activation on the same section does nothing. A change to the section's data
         ' source (sectionDropDownChanged = True) reloads even for the same GUID, because the
@@ -297,7 +297,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
         ' memory and are saved together by SaveElement.
         If m_dictElement.ContainsKey(selectedSectionDTO.GUID) Then
 
-            Dim sectionLabelText As String = StringManip.ObjectToString(m_selectedSectionRow(DynamicBillingCustomReportSection.Fields.Section_Label_Text.ToString()))
+            Dim sectionLabelText As String = StringManip.ObjectToString(m_selectedSectionRow(DynamicBillingCustomReportSection.Fields.Header_Text.ToString()))
             stbSelectedReportSection.Text = "Selected section: " & sectionLabelText
 
             Dim dsModel As Utilities.ModelState
@@ -356,7 +356,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
         ' Nothing is sent until a section has been loaded.
         If m_selectedSectionDTO Is Nothing Then Return
 
-        p_modelState.HashTable.Item(DynamicBillingCustomReportSection.Fields.SectionDataSource.ToString()) = m_selectedSectionDTO.SectionDataSource
+        p_modelState.HashTable.Item(DynamicBillingCustomReportSection.Fields.Section_Data_Source.ToString()) = m_selectedSectionDTO.SectionDataSource
     End Sub
 
     ''' <summary>
@@ -433,7 +433,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
 
     Private Sub Element_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs)
         ' New elements belong to the section selected when the row is added.
-        e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportElement.Fields.Section_Id.ToString(), m_selectedSectionGUID)
+        e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportElement.Fields.DynamicBillingCustomReportSectionGUID.ToString(), m_selectedSectionGUID)
         e.rowManagerForNewRow.UpdateFieldIfFound(DynamicBillingCustomReportElement.Fields.IsFixedSize.ToString(), False)
         SetNextPosition(m_treeElement, e.rowManagerForNewRow, DynamicBillingCustomReportElement.Fields.Position.ToString())
     End Sub

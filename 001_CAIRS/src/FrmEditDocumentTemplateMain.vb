@@ -42,7 +42,7 @@ Public Class FrmEditDocumentTemplateMain
     Public Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal p_basicActions As IActionBasic, schDocument As Unique.CAIRS.Common.Schema.IClsHTMLNoteSchema, docFields As Unique.CAIRS.Common.Document.UniqueDocumentBase, hideNewDeleteAction As Boolean)
         ' The one flag hides both the save-and-new and the delete action; the caption falls back
         ' to the default.
-        MyBase.New(p_callBack, p_basicActions, FrmEditDocumentTemplateMain.Settings(, hideNewDeleteAction, hideNewDeleteAction))
+        MyBase.New(p_callBack, p_basicActions, FrmEditDocumentTemplateMain.Settings(, hideNewDeleteAction, hideNewDeleteAction), Nothing)
         InitializeComponent()
         m_schDocument = schDocument
         m_docFields = docFields
@@ -50,7 +50,7 @@ Public Class FrmEditDocumentTemplateMain
     End Sub
 
     Public Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal p_basicActions As Unique.CAIRS.Common.ActionSetBase, schDocument As Unique.CAIRS.Common.Schema.IClsHTMLNoteSchema, docFields As Unique.CAIRS.Common.Document.UniqueDocumentBase, hideNewDeleteAction As Boolean)
-        MyBase.New(p_callBack, p_basicActions, FrmEditDocumentTemplateMain.Settings(, hideNewDeleteAction, hideNewDeleteAction))
+        MyBase.New(p_callBack, p_basicActions, FrmEditDocumentTemplateMain.Settings(, hideNewDeleteAction, hideNewDeleteAction), Nothing)
         InitializeComponent()
         m_schDocument = schDocument
         m_docFields = docFields

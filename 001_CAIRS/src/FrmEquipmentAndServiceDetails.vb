@@ -117,11 +117,11 @@ Public Class FrmEquipmentAndServiceDetails
     Private Sub m_treePricingHistory_AfterRowAdded(sender As Object, e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treePricingHistory.AfterRowAdded
         ' New rows are tied to the current item and start at zero cost from today's date, with no
         ' time part. Fields absent from the row are skipped.
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.FKEquipmentServiceMain.ToString, Me.m_treePricingHistory.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.BillableCostGUID.ToString, Me.m_treePricingHistory.PrimarySearchGuid)
 
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.CostBaseUnits.ToString, 0)
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.CostUnitPrice.ToString, 0)
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.CostStartDate.ToString, Date.Now.Date)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.One_Time_Cost.ToString, 0)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.Recurring_Cost.ToString, 0)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.EquipmentServicePricingHistory.Fields.Cost_Start_Date.ToString, Date.Now.Date)
     End Sub
 
     Private Sub m_treePricingHistory_AfterDataChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinDataSource.CellDataUpdatingEventArgs) Handles m_treePricingHistory.AfterCellDataUpdated
@@ -176,11 +176,11 @@ Public Class FrmEquipmentAndServiceDetails
         Get
             If drCostType Is Nothing Then Return False
 
-            Dim ethisRet As Common.Schema.EquipmentServiceMain.ReturnPolicy
+            Dim ethisRet As Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy
             ' IsSet is read as a byte and compared to the ReturnPolicy value. A missing row counts
             ' as not a set.
-            ethisRet = CByte(drCostType.Item(Common.Schema.EquipmentServiceType.Fields.IsSet.ToString))
-            Return ethisRet = Common.Schema.EquipmentServiceMain.ReturnPolicy.Set
+            ethisRet = CByte(drCostType.Item(Common.Schema.EquipmentServiceType.Fields.Return_Policy.ToString))
+            Return ethisRet = Unique.DTO.Table.EquipmentServiceMain.ReturnPolicy.Set
 
         End Get
     End Property
@@ -226,7 +226,7 @@ Public Class FrmEquipmentAndServiceDetails
 
     Public ReadOnly Property IsServiceType As Boolean
         Get
-            Return Me.m_menuItem.FormDisplayOption = Common.Schema.EquipmentServiceType.EnumFormDisplayOption.Service
+            Return Me.m_menuItem.FormDisplayOption = FrmEquipmentAndServicesMenu.FormDisplayOption.ShowForServices
         End Get
     End Property
 

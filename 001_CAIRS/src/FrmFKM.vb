@@ -24,6 +24,13 @@ Public Class FrmFKM
 
     Private m_useWopr As Boolean
 
+    ''' <summary>The details form's grid (the feature key map record).</summary>
+    Private ReadOnly Property Grid As UltraGrid
+        Get
+            Return m_frmDetails.Grid
+        End Get
+    End Property
+
     Sub New(ByVal p_callBack As Callback,
             ByVal displayOption As CAIRSMenuForm.CommonFormDisplayOptions,
             ByVal actionKeyInsertBegin As String,
@@ -72,14 +79,14 @@ Public Class FrmFKM
 
     Private Sub Do_Switch()
 
-        Dim switchTypeGuid As Guid = New Guid(Grid.Rows(0).Cells(FeatureKeyMap.Fields.SwitchTypeGuid.ToString).Value.ToString)
+        Dim switchTypeGuid As Guid = New Guid(Grid.Rows(0).Cells(FeatureKeyMap.Fields.RelatedSwitchGUID.ToString).Value.ToString)
         Dim selector As New FrmSwitchDropDown(switchTypeGuid)
 
         selector.ShowDialog(False)
 
         If selector.DialogResult = System.Windows.Forms.DialogResult.OK Then
             'The primary table must always be at index 0
-            DataSetInModel.Tables(0).Rows(0).Item(FeatureKeyMap.Fields.SwitchTypeGuid.ToString) = selector.SwitchGuid
+            DataSetInModel.Tables(0).Rows(0).Item(FeatureKeyMap.Fields.RelatedSwitchGUID.ToString) = selector.SwitchGuid
             AMC.HasChanges = True 'Programically changed the vlaue of the cell
         End If
 
@@ -143,7 +150,7 @@ Public Class FrmFKM
     Private Function CheckSwitchStatus(ByVal requestGuid As Guid) As Boolean
 
         Dim progressForm As New SwitchRequestProgress
-        progressForm.ShowProgress(requestGuid, Unique.DTO.Table.SwitchRequest.ProcessStatus.ReadyForProcessingTL1,
+        progressForm.ShowProgress(requestGuid, Unique.DTO.Table.SwitchRequest.ProcessStatus.NotExecuted,
                                   "Feature Key Map", Me)
         CheckSwitchStatus = progressForm.Success
 

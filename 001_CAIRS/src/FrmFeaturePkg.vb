@@ -1,4 +1,5 @@
 Imports Unique.CAIRS
+Imports Unique.CAIRS.Common
 ''' <summary>
 ''' Edit form for one feature package. General shows the details form. Features opens a checklist
 ''' child form, which is always expected at MdiChildren(1) as FrmFeatPkgFeats.
@@ -93,7 +94,7 @@ Public Class FrmFeaturePkg
 
         If Not DataSetInModel Is Nothing Then
 
-            switchId = CType(DataSetInModel.Tables(Common.Schema.FeaturePackages.GetTableNameInDB).Rows(0).Item(Common.Schema.FeaturePackages.Fields.SWITCH_ID.ToString), Guid)
+            switchId = CType(DataSetInModel.Tables(Common.Schema.FeaturePackages.TblName).Rows(0).Item(Common.Schema.FeaturePackages.Fields.SwitchGuid.ToString), Guid)
 
             ' Guid.Empty means no switch has been chosen yet. Without one, the feature list cannot
             ' be filtered, so the user is told instead.
@@ -102,10 +103,10 @@ Public Class FrmFeaturePkg
                 Exit Sub
             ElseIf Me.MdiChildren.Length = 2 Then
                 Dim childForm As CAIRS.FrmFeatPkgFeats = DirectCast(Me.MdiChildren(1), CAIRS.FrmFeatPkgFeats)
-                childForm.Activate(CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Common.Schema.FeaturePackages.Fields.SWITCH_TYPE.ToString), Integer), switchId)
+                childForm.Activate(CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Common.Schema.FeaturePackages.Fields.Category.ToString), Integer), switchId)
             Else
                 ' A new checklist starts from the saved FeatPkgFeatures rows as its selection.
-                Dim mychildForm As New CAIRS.FrmFeatPkgFeats(DataSetInModel.Tables("FeatPkgFeatures"), CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Common.Schema.FeaturePackages.Fields.SWITCH_TYPE.ToString), Integer), switchId)
+                Dim mychildForm As New CAIRS.FrmFeatPkgFeats(DataSetInModel.Tables("FeatPkgFeatures"), CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Common.Schema.FeaturePackages.Fields.Category.ToString), Integer), switchId)
 
                 mychildForm.MdiParent = Me
                 mychildForm.LoadList(Guid.Empty)
@@ -190,11 +191,11 @@ Public Class FrmFeaturePkg
                         Dim tRow As DataRow = DataSetInModel.Tables("FeatPkgFeatures").NewRow
                         tRow.Item(0) = Guid.NewGuid
                         tRow.Item(1) = featurePkgId
-                        tRow.Item(2) = dr(CAIRS.Common.Schema.View.SwitchFeaturesDetailed.Fields.COMPONENT_ID.ToString)
-                        tRow.Item(3) = CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.SWITCH_TYPE.ToString), Integer)
+                        tRow.Item(2) = dr(Common.Schema.View.SwitchFeaturesDetailed.Fields.COMPONENT_ID.ToString)
+                        tRow.Item(3) = CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.Category.ToString), Integer)
                         ' This makes one model call per newly checked feature. If it fails, the
                         ' error is shown, 0 is stored and the save continues.
-                        tRow.Item(4) = GetSwitchType(CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.SWITCH_ID.ToString), Guid))
+                        tRow.Item(4) = GetSwitchType(CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.SwitchGuid.ToString), Guid))
                         DataSetInModel.Tables("FeatPkgFeatures").Rows.Add(tRow)
                     End If
                 Else
@@ -257,8 +258,8 @@ Public Class FrmFeaturePkg
 
         Try
             If Not Me.DataSetInModel Is Nothing Then
-                Dim switchId As Guid = CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.SWITCH_ID.ToString), Guid)
-                Dim pkgName As String = CStr(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.PKG_NAME.ToString))
+                Dim switchId As Guid = CType(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.SwitchGuid.ToString), Guid)
+                Dim pkgName As String = CStr(DataSetInModel.Tables("FeaturePackages").Rows(0).Item(Schema.FeaturePackages.Fields.Feature_Package.ToString))
 
                 If pkgName <> "" Then
                     returnValue = True

@@ -76,7 +76,7 @@ Public Class FrmFillPercentageBase
 
             ' Only the building report splits bars by path.
             If TypeOf m_schFill Is BuildingFillPercentage Then
-                pathIDColumnName = BuildingFillPercentage.AdditionalFields.PathGuid.ToString()
+                pathIDColumnName = BuildingFillPercentage.AdditionalFields.TerminalGUID.ToString()
             End If
 
             'Resive the previous chart to avoid direct Binding.
@@ -94,10 +94,10 @@ Public Class FrmFillPercentageBase
 
                 ' Each distinct fill-column value becomes its own Integer column, which is one
                 ' stacked segment of every bar.
-                col = Me.AddColumnIfMissing(dtPathAvailabilityNew, dr(m_schFill.Fn(BaseFillPercentage.Fields.FillColumn)).ToString)
+                col = Me.AddColumnIfMissing(dtPathAvailabilityNew, dr(m_schFill.Fn(BaseFillPercentage.Fields.Status)).ToString)
 
                 ' A DBNull region throws here, and the Catch below reports it.
-                regionID = DirectCast(Me.GetDataIfColumnExists(dr, m_schFill.Fn(BaseFillPercentage.Fields.RegionGUID)), Guid)
+                regionID = DirectCast(Me.GetDataIfColumnExists(dr, m_schFill.Fn(BaseFillPercentage.Fields.ConnectionGUID)), Guid)
 
                 If pathIDColumnName <> String.Empty Then
                     pathRegionKey = GuidHelper.ObjectToGuid(Me.GetDataIfColumnExists(dr, pathIDColumnName))
@@ -117,7 +117,7 @@ Public Class FrmFillPercentageBase
                 End If
 
                 ' A null fill count also throws on conversion and ends the whole chart load.
-                FillCount = CInt(dr(m_schFill.Fn(BaseFillPercentage.Fields.FillCount)))
+                FillCount = CInt(dr(m_schFill.Fn(BaseFillPercentage.Fields.Total_Paths_In_Group)))
 
                 ' A newly created row holds DBNull in every column until first set. Repeated rows
                 ' with the same key and fill value are summed, e.g. counts 3 and 4 give 7.

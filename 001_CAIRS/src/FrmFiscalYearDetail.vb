@@ -16,7 +16,7 @@ Public Class FrmFiscalYearDetail
 
 
     Public Sub New()
-        MyBase.New(New BillingFiscalYear, Nothing, False)
+        MyBase.New(New Unique.CAIRS.Common.Actions.BillingFiscalYear, Nothing, False)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -79,7 +79,7 @@ Public Class FrmFiscalYearDetail
             Me.SelectedUnassignedAccountRow = Nothing
         Else
             Dim siteInfo As New SiteInfoWithPath
-            Me.SelectedUnassignedAccountGUID = GuidHelper.ObjectToGuid(gridRow.Cells(BillingAccount.Fields.BillingAccountGUID.ToString).Value)
+            Me.SelectedUnassignedAccountGUID = GuidHelper.ObjectToGuid(gridRow.Cells(Unique.CAIRS.Common.Schema.BillingAccount.Fields.GUID.ToString).Value)
             Me.SelectedUnassignedAccountRow = gridRow
         End If
     End Sub
@@ -103,7 +103,7 @@ Public Class FrmFiscalYearDetail
     Private Sub LoadAccountAutoNumberSetting()
         ObjectHelper.DestroyObject(Me.m_frmProgress)
         Dim ms As New ModelState("Maintenance.GetAutoNumberSetting")
-        ms.HashTable.Add("AutoNumberType", Unique.DTO.Table.AutoNumberSchema.Component.BillingAccounts)
+        ms.HashTable.Add("AutoNumberType", Unique.DTO.Table.AutoNumberSchema.Component.Official_Account)
         WinController.TransferControlAsync(ms, New Unique.CoreBase.Root.Interfaces.TransferControlAsyncCompleted(AddressOf LoadAccountAutoNumberSettingComplete))
         Me.m_frmProgress = New FrmCoreProgressNotification
         Me.m_frmProgress.ShowProgress("Loading auto number setting for accounts.")
@@ -138,7 +138,7 @@ Public Class FrmFiscalYearDetail
         ' controller is destroyed next.
         Me.srchAccounts.DisableSearch()
         ObjectHelper.DestroyObject(Me.m_treeAccounts)
-        Dim ActionSet As New ControlUtilities.Generic.UniqueActionSet(New BillingAccount, "Accounts")
+        Dim ActionSet As New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.BillingAccount, "Accounts")
         ActionSet.ListActionKey = "BillingAccount.LIST.ByFiscalYear"
         Me.m_treeAccounts = New GridTreeController.UniqueGridTreeController(Me.grdAccounts.uGrid, ActionSet)
 
@@ -154,15 +154,15 @@ Public Class FrmFiscalYearDetail
         Try
             If Me.m_shouldUseAutoNumber = True Then
                 ' This placeholder is written only while the auto-number setting is on.
-                rowManager.UpdateFieldIfFound(BillingAccount.Fields.AccountNumber.ToString, "Automatic By Setting")
+                rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number.ToString, "Automatic By Setting")
             End If
             ' New rows are tied to the year being edited.
-            rowManager.UpdateFieldIfFound(BillingAccount.Fields.FiscalYearGUID.ToString, Me.GuidFieldValue)
-            rowManager.UpdateFieldIfFound(BillingAccount.Fields.AccountActiveIndicator.ToString, CType(1, Byte))
-            rowManager.UpdateFieldIfFound(BillingAccount.Fields.AccountLastActivityDateTime.ToString, Date.Now)
-            rowManager.UpdateFieldIfFound(BillingAccount.Fields.NonBillableWorkDate.ToString, False)
-            rowManager.UpdateFieldIfFound(BillingAccount.Fields.VacationDate.ToString, False)
-            rowManager.UpdateFieldIfFound(BillingAccount.Fields.DirectSupportDate.ToString, False)
+            rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.FiscalYearGUID.ToString, Me.GuidFieldValue)
+            rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.AccountActiveIndicator.ToString, CType(1, Byte))
+            rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.AccountLastActivityDateTime.ToString, Date.Now)
+            rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.NonBillableWorkDate.ToString, False)
+            rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.VacationDate.ToString, False)
+            rowManager.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccount.Fields.DirectSupportDate.ToString, False)
         Catch exc As Exception
             DisplayMessage.ShowErrorForm(Me, exc, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
         End Try
@@ -293,7 +293,7 @@ Public Class FrmFiscalYearDetail
     Private Function GetSelectedExistingAccountListByGUID() As Dictionary(Of Guid, DataRow)
         ' Rows in the first table are keyed by BillingAccountGUID for the duplicate check.
         Dim dt As DataTable = Me.m_treeAccounts.PrimaryDataSet.Tables(0)
-        Return ADOMod.TransferDataTableToDictionary(dt, BillingAccount.Fields.BillingAccountGUID.ToString)
+        Return ADOMod.TransferDataTableToDictionary(dt, Unique.CAIRS.Common.Schema.BillingAccount.Fields.GUID.ToString)
     End Function
 
 #End Region

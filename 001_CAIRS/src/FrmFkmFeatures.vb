@@ -63,10 +63,10 @@ Public Class FrmFkmFeatures
     Private Sub FrmFkmFeatures_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Runs on Load, after a constructor has set the grid's DataSource.
         Displays.MakeDropDown(CType(uGrid.DataSource, DataSet), uGrid)
-        Displays.HideColumns(uGrid, New String() {Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.FkmFeatureIndexGuid.ToString, _
-                                                  Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureName.ToString, _
-                                                  Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.DescriptiveName.ToString, _
-                                                  Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.DatabaseValue.ToString})
+        Displays.HideColumns(uGrid, New String() {Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureKeyMapFeatureGUID.ToString, _
+                                                  Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.Feature_Name.ToString, _
+                                                  Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.Manufacturer_Feature_Name.ToString, _
+                                                  Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.FkmGUID.ToString})
 
         ' set them all to read only
         For Each column As DataColumn In CType(uGrid.DataSource, DataSet).Tables("FkmFeatures").Columns

@@ -107,7 +107,7 @@ Public Class FrmFundedProgramUnderfundedTransferMenu
 
         ' The row must have the AccountGUID column, which only the by-account summary rows are
         ' expected to carry.
-        Dim accountGuid As Guid = GuidHelper.ObjectToGuid(row.Cells(sc.Fn(Schema.View.FundedProgramUnderfundedTransfersByAccount.Fields.AccountGUID)).Value)
+        Dim accountGuid As Guid = GuidHelper.ObjectToGuid(row.Cells(sc.Fn(Schema.View.FundedProgramUnderfundedTransfersByAccount.Fields.BillingAccountGUID)).Value)
 
         Dim f As New FrmFundedProgramUnderfundedTransferListMain(AddressOf CallBack)
         Dim list As New List(Of UniqueModelStateItem)
@@ -156,25 +156,25 @@ Public Class FrmFundedProgramUnderfundedTransferMenu
         Dim sc As New Schema.View.FundedProgramUnderfundedTransfersByAccount
 
         Dim item As Item
-        Dim ResolvedField As String = tsc.Fn(Schema.BillingFundedProgramNegativeBalanceTransfer.Fields.IsResolved)
+        Dim ResolvedField As String = tsc.Fn(Schema.BillingFundedProgramNegativeBalanceTransfer.Fields.Status)
 
         Select Case m_lastViewLoaded
             Case mc_ViewResolvedTransferredCharges
 
-                item = New Search.Item(ResolvedField, "=", CByte(1))
+                item = New Search.Item(ResolvedField, "=", CByte(1), DbType.Byte)
             Case mc_ViewUnresolvedTransferredCharges
 
-                item = New Search.Item(ResolvedField, "=", CByte(0))
+                item = New Search.Item(ResolvedField, "=", CByte(0), DbType.Byte)
             Case mc_ViewUnresolvableByAccount
 
-                item = New Search.Item(sc.Fn(Schema.View.FundedProgramUnderfundedTransfersByAccount.Fields.SumLedgerQty), "<", 0)
+                item = New Search.Item(sc.Fn(Schema.View.FundedProgramUnderfundedTransfersByAccount.Fields.Remaining_Balance), "<", 0, DbType.Decimal)
 
             ' Nothing and empty are taken as funding available, so the first load before any view
             ' is chosen is already filtered. A sum of exactly 0 counts as funding available, not
             ' underfunded.
             Case mc_ViewResolvableByAccount, Nothing, String.Empty
 
-                item = New Search.Item(sc.Fn(Schema.View.FundedProgramUnderfundedTransfersByAccount.Fields.SumLedgerQty), ">=", 0)
+                item = New Search.Item(sc.Fn(Schema.View.FundedProgramUnderfundedTransfersByAccount.Fields.Remaining_Balance), ">=", 0, DbType.Decimal)
 
             Case Else
                 item = Nothing

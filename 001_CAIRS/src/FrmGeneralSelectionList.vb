@@ -85,7 +85,7 @@ Public Class FrmGeneralSelectionList
                     For Each dr As DataRow In .Rows
                         Dim checkGuid As Guid = CType(dr(ordGuid), Guid)
                         If checkGuid = itemGuid Then
-                            Dim prmpt As DialogResult = Me.DisplayMessage.Show("This item has already been associated to another record.  If this item is associated to this record it will no longer be associated to the other related record.", "Record association warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                            Dim prmpt As DialogResult = DisplayMessage.Show("This item has already been associated to another record.  If this item is associated to this record it will no longer be associated to the other related record.", "Record association warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
                             ' After OK, the loop exits so the user is asked once, even if the GUID
                             ' appears in several rows.
                             If prmpt <> System.Windows.Forms.DialogResult.OK Then Return False Else Exit For
@@ -142,7 +142,7 @@ Public Class FrmGeneralSelectionList
             Return Me.DoDropItems_DoDrop(helper, doDropAfterTest)
 
         Catch ex As Exception
-            Me.DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning, "")
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning, "")
 
         End Try
         Return DragDropEffects.None
@@ -245,7 +245,7 @@ Public Class FrmGeneralSelectionList
 
             Dim itemGuid As Guid = GuidHelper.ObjectToGuid(dr(m_Component.PmjProps.FnForItemAssocGuid))
             If checkItemGuids.ContainsKey(itemGuid) Then
-                Me.DisplayMessage.ShowMessage(Me, "Unable to save.  The item, " & Me.LookupItemByGuid(itemGuid) & ", has been added more than once to the association list.  This value must be removed before saving.", "Errors must be corrected before saving.", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Asterisk, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
+                DisplayMessage.ShowMessage(Me, "Unable to save.  The item, " & Me.LookupItemByGuid(itemGuid) & ", has been added more than once to the association list.  This value must be removed before saving.", "Errors must be corrected before saving.", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Asterisk, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
                 Return False
             End If
 
@@ -277,7 +277,7 @@ Public Class FrmGeneralSelectionList
         Try
             ' When this returns True, the message is shown and nothing is added.
             If Me.m_treeAssoc(False) Then
-                Me.DisplayMessage.ShowMessage("Please fill out any new rows before adding any additional associations.", MsgBoxStyle.Exclamation, Nothing)
+                DisplayMessage.ShowMessage("Please fill out any new rows before adding any additional associations.", MsgBoxStyle.Exclamation, Nothing)
                 Exit Sub
             End If
             Dim itemGuid As Guid = GuidHelper.ObjectToGuid(e.RowManager("GUID"))
@@ -287,7 +287,7 @@ Public Class FrmGeneralSelectionList
                 ' PromptCanAddItem, so no in-use warning is shown on double-click.
                 For Each dr As DataRow In Me.m_treeAssoc.PrimaryBand.PrimaryDataTable.Rows
                     If GuidHelper.ObjectToGuid(dr.Item(Me.m_Component.PmjProps.FnForItemAssocGuid)) = itemGuid Then
-                        Me.DisplayMessage.Show("The selected item has already been associated.")
+                        DisplayMessage.Show("The selected item has already been associated.")
                         Exit Sub
                     End If
                 Next
@@ -297,7 +297,7 @@ Public Class FrmGeneralSelectionList
                 End With
             End If
         Catch ex As Exception
-            Me.DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning, "")
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning, "")
         End Try
     End Sub
 End Class

@@ -93,7 +93,7 @@ Public Class FrmImportBillingFundedProgramDetail
         ObjectHelper.DisposeExistingObject(m_treeColumns)
         m_actionColumns = New Unique.CAIRS.Common.Actions.BillingFundedProgramImportTemplateColumnMapping
         Dim actionSet As New ControlUtilities.Generic.UniqueActionSet(m_actionColumns, "Column Mapping")
-        actionSet.DeleteActionKey = m_actionColumns.DeleteKey
+        actionSet.DeleteActionKey = Unique.CAIRS.Common.Actions.BillingFundedProgramImportTemplateColumnMapping.Delete
 
         m_treeColumns = New ControlUtilities.GridTreeController.UniqueGridTreeController(Me.grdColumnMapping.UltraGrid, actionSet)
         m_treeColumns.UseLoadOnDemand = False
@@ -231,7 +231,7 @@ Public Class FrmImportBillingFundedProgramDetail
         Select Case e.Cell.Column.Key
             Case MainFields.Import_Type.ToString
                 UpdateSystemFieldDropdown()
-            Case MainFields.Header_Row_Offset.ToString
+            Case MainFields.Rows_Before_Header.ToString
                 AddInitialColumnMappingRecordsIfNeeded(True)
                 RefreshFilePreview()
         End Select
@@ -269,7 +269,7 @@ Public Class FrmImportBillingFundedProgramDetail
         Try
             Using xls As New Unique.DataFile.XLSX.Reader.XLSXReader(filePath)
                 xls.Open(_sheetNumber)
-                xls.RowsBeforeHeaderToSkip = ConvHelper.TryByte(Me(MainFields.Header_Row_Offset.ToString), 0)
+                xls.RowsBeforeHeaderToSkip = ConvHelper.TryByte(Me(MainFields.Rows_Before_Header.ToString), 0)
                 ' Checked before any row is deleted, so a sheet with no rows leaves the existing
                 ' mappings in place.
                 If Not xls.NextRow Then
@@ -304,7 +304,7 @@ Public Class FrmImportBillingFundedProgramDetail
                     Dim currentCell = xls.HeaderCell(intColumn)
                     Dim val = ObjectToString(currentCell.GetValue)
                     Dim colManager = m_treeColumns.AddRow
-                    colManager.UpdateFieldIfFound(schColumns.Fn(MappingFields.Funded_Program_Import_Template_GUID), GuidFieldValue)
+                    colManager.UpdateFieldIfFound(schColumns.Fn(MappingFields.FundedProgramImportTemplateGUID), GuidFieldValue)
                     colManager.UpdateFieldIfFound(schColumns.Fn(MappingFields.Column_Index), intColumn)
                     If Not String.IsNullOrEmpty(val) Then
                         colManager.UpdateFieldIfFound(schColumns.Fn(MappingFields.Column_Heading_Caption), val)
@@ -330,16 +330,16 @@ Public Class FrmImportBillingFundedProgramDetail
     ''' </summary>
     Private Sub ShowHideUIElementsForImportType()
         Select Case m_importType
-            Case Unique.DTO.Table.BillingFundedProgramImportTemplateMain.ImportType.Sort
+            Case Unique.DTO.Table.BillingFundedProgramImportTemplateMain.ImportType.Status_of_Funds
                 Hide_Sort(True)
-            Case Unique.DTO.Table.BillingFundedProgramImportTemplateMain.ImportType.Detail
+            Case Unique.DTO.Table.BillingFundedProgramImportTemplateMain.ImportType.Funded_Program_Account_Details
                 Hide_Sort(False)
         End Select
     End Sub
 
     Private Sub Hide_Sort(willHide As Boolean)
         Dim schAssociation As New Unique.CAIRS.Common.Schema.BillingFundedProgramImportTemplateColumnMapping()
-        Dim sortFieldName As String = schAssociation.Fn(MappingFields.Relate_To_Row_ID)
+        Dim sortFieldName As String = schAssociation.Fn(MappingFields.Sort)
         Dim colCustom As Infragistics.Win.UltraWinGrid.UltraGridColumn = grdColumnMapping.uGrid.DisplayLayout.Bands(0).Columns(sortFieldName)
         colCustom.Hidden = willHide
     End Sub
@@ -377,7 +377,7 @@ Public Class FrmImportBillingFundedProgramDetail
         Dim locationOfTheFile As String = Unique.Utilities.StringManip.ObjectToString(Me(MainFields.Model_File_Path.ToString))
         'Transfer Excel into a Dataset
         Dim excelTransfer As New Unique.DataFile.XLSX.Reader.TransferToDataset
-        excelTransfer.RowsBeforeHeaderToSkip = ConvHelper.TryByte(Me(MainFields.Header_Row_Offset.ToString), 0)
+        excelTransfer.RowsBeforeHeaderToSkip = ConvHelper.TryByte(Me(MainFields.Rows_Before_Header.ToString), 0)
         _sheetNumber = ConvHelper.TryShort(Me(MainFields.Sheet_Number.ToString), 0)
         Dim xlDS = excelTransfer.DoTransfer(locationOfTheFile, 100, _sheetNumber)
         e.Result = xlDS
@@ -736,8 +736,8 @@ Public Class FrmImportBillingFundedProgramDetail
     ''' and clears InitialModelFilePath, so AfterDataLoaded does not build the rows a second time.
     ''' </summary>
     Public Sub InitializeDataPreviews()
-        Me.Item(MainFields.Model_File_Path.ToString, True) = _initialModelFilePath
-        Me.Item(MainFields.Sheet_Number.ToString, True) = _sheetNumber
+        Me(MainFields.Model_File_Path.ToString, True) = _initialModelFilePath
+        Me(MainFields.Sheet_Number.ToString, True) = _sheetNumber
         AddInitialColumnMappingRecordsIfNeeded(True)
         RefreshFilePreview()
     End Sub

@@ -154,7 +154,7 @@ Inherits CAIRSMenuForm
         For Each row As DataRow In _
             ds.Tables("SetTypeVirtualButton").Rows
             selectString = selectString + _
-                Unique.CAIRS.Common.Schema.SetTypeVirtualButtonFeature.Fields.SetTypeVirtualButtonGuid.ToString + "='" + _
+                Unique.CAIRS.Common.Schema.SetTypeVirtualButtonFeature.Fields.VirtualButtonGUID.ToString + "='" + _
                 row.Item(Unique.CAIRS.Common.Schema.SetTypeVirtualButton.Fields.Guid.ToString).ToString + "' OR "
 
         Next row
@@ -178,8 +178,8 @@ Inherits CAIRSMenuForm
         Dim guidList As New List(Of Guid)
         Dim foundRows As DataRow()
         Dim g As Guid
-        Dim sti As New SetTypeImage
-        Dim stvbf As New SetTypeVirtualButtonFeature
+        Dim sti As New Schema.SetTypeImage
+        Dim stvbf As New Schema.SetTypeVirtualButtonFeature
         Dim table As System.Data.DataTable
 
         m_strBuild = New StringBuilder("Duplicates in IMPORT files" + System.Environment.NewLine)
@@ -280,30 +280,30 @@ Inherits CAIRSMenuForm
         Dim ex As Exception
         Try
             importTable.ParentRelations.Add( _
-                    "FK_" + st.Fn(SetType.Fields.BaseSetTypeGuid) + "_" + st.Fn(SetType.Fields.Guid), _
+                    "FK_" + st.Fn(SetType.Fields.Base_Set_Type) + "_" + st.Fn(SetType.Fields.Guid), _
                         importTable.Columns(st.Fn(SetType.Fields.Guid)), _
-                            importTable.Columns(st.Fn(SetType.Fields.BaseSetTypeGuid)))
+                            importTable.Columns(st.Fn(SetType.Fields.Base_Set_Type)))
         Catch ex
             isRelError = True
         End Try
 
         Dim findIndex As Integer
         For Each dr As DataRow In importTable.Rows
-            If dr.Item(st.Fn(SetType.Fields.BaseSetTypeGuid)) Is DBNull.Value Then
+            If dr.Item(st.Fn(SetType.Fields.Base_Set_Type)) Is DBNull.Value Then
                 Continue For
             End If
-            findIndex = dvImportSetType.Find(dr.Item(st.Fn(SetType.Fields.BaseSetTypeGuid)))
+            findIndex = dvImportSetType.Find(dr.Item(st.Fn(SetType.Fields.Base_Set_Type)))
             If findIndex = -1 Then
                 'Check to see if this is caused by the selection of the BaseSet Level,
                 'if so add a better message
-                Dim foundRows As DataRowView() = m_dvSetType.FindRows(dr.Item(st.Fn(SetType.Fields.BaseSetTypeGuid)))
+                Dim foundRows As DataRowView() = m_dvSetType.FindRows(dr.Item(st.Fn(SetType.Fields.Base_Set_Type)))
                 If foundRows.Length > 0 Then
-                    errString.Append("Base Set Type '" + Convert.ToString(foundRows(0).Item(st.Fn(SetType.Fields.Level))) + _
+                    errString.Append("Base Set Type '" + Convert.ToString(foundRows(0).Item(st.Fn(SetType.Fields.Set_Type_Name))) + _
                                     "' must be selected for the Set '" + _
-                                    Convert.ToString(dr.Item(st.Fn(SetType.Fields.Level))) + "'" + vbNewLine)
+                                    Convert.ToString(dr.Item(st.Fn(SetType.Fields.Set_Type_Name))) + "'" + vbNewLine)
                 Else
                     errString.Append("Referenced Base Set Type not found for the Set '" + _
-                                             Convert.ToString(dr.Item(st.Fn(SetType.Fields.Level))) + "'" + vbNewLine)
+                                             Convert.ToString(dr.Item(st.Fn(SetType.Fields.Set_Type_Name))) + "'" + vbNewLine)
                 End If
 
             Else

@@ -20,12 +20,12 @@ Public Class FrmImportSetDevices
         Dim devSet As New Schema.SetType
         Dim devSetBySwitch As New Schema.SetTypeBySwitchType
 
-        uGrid.DisplayLayout.Bands(0).Columns(devSet.Fn(Schema.SetType.Fields.ID, False)).Hidden = True
+        uGrid.DisplayLayout.Bands(0).Columns(devSet.Fn(Schema.SetType.Fields.GUID, False)).Hidden = True
         ' Hidden columns stay bound and ImportSets still reads them. This name must match the
         ' literal used there.
         uGrid.DisplayLayout.Bands(0).Columns("SetTypeBySwitchTypeGUID").Hidden = True
         uGrid.DisplayLayout.Bands(0).Columns(devSetBySwitch.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, False)).Hidden = True
-        uGrid.DisplayLayout.Bands(0).Columns(devSet.Fn(Schema.SetType.Fields.BASESERIALNUM, False)).Hidden = True
+        uGrid.DisplayLayout.Bands(0).Columns(devSet.Fn(Schema.SetType.Fields.Base_Set_Type, False)).Hidden = True
 
 
     End Sub
@@ -87,13 +87,13 @@ Public Class FrmImportSetDevices
             If CBool(uGrid.Rows(Row).Cells(SELECTION_COLUMN).Value) Then
 
                 'Query on all of the sets
-                SetID = CType(uGrid.Rows(Row).Cells(devSet.Fn(Schema.SetType.Fields.ID, False)).Value, Guid)
+                SetID = CType(uGrid.Rows(Row).Cells(devSet.Fn(Schema.SetType.Fields.GUID, False)).Value, Guid)
                 If Not SetTypeCondition.Equals(String.Empty) Then
                     SetTypeCondition &= " or "
                 End If
                 ' Each ticked row adds one term, joined by " or ", with the GUID in braces. Two
                 ' ticked rows give "<id field>={guid1} or <id field>={guid2}".
-                SetTypeCondition &= devSet.Fn(Schema.SetType.Fields.ID, False) & "={" & SetID.ToString() & "}"
+                SetTypeCondition &= devSet.Fn(Schema.SetType.Fields.GUID, False) & "={" & SetID.ToString() & "}"
 
 
                 'Query on all of the switches that the sets go with
@@ -103,7 +103,7 @@ Public Class FrmImportSetDevices
                 End If
                 ' One term per ticked row, so a switch type shared by two ticked sets appears
                 ' twice; the repeated equal term does not change the result.
-                SwitchTypeCondition &= devSetBySwitch.Fn(Schema.SetTypeBySwitchType.Fields.ID, False) & "={" & SwitchTypeID.ToString() & "}"
+                SwitchTypeCondition &= devSetBySwitch.Fn(Schema.SetTypeBySwitchType.Fields.GUID, False) & "={" & SwitchTypeID.ToString() & "}"
             End If
         Next
 

@@ -4,6 +4,7 @@ Option Explicit On
 Imports Unique.CAIRS.Common.Schema, Unique.CAIRS.Common.Properties
 Imports Unique.Utilities
 Imports System.Data, System.Data.OleDb, System.IO
+Imports DataKeys = Unique.CoreBase.DataModelKey.Data
 
 Public Class FrmImportUCEDataMenu
     Inherits CAIRSMenuListForm
@@ -96,7 +97,7 @@ Public Class FrmImportUCEDataMenu
                     dsVerify = OpenInAccessCreateDS(fileAndPath, arrTableNames)
 
                     'Do the import
-                    Dim ms As New ModelState(UCE_CustomActions.UPDATE.ImportDSSData)
+                    Dim ms As New ModelState("UCE_CustomActions.UPDATE.ImportDSSData")
                     ms.HashTable("DataSet") = dsVerify
                     ms.HashTable("CallPricingGroupGUID") = currentCPGGUID
 
@@ -148,7 +149,7 @@ Public Class FrmImportUCEDataMenu
                     dsVerify = OpenInAccessCreateDS(fileAndPath, arrTableNames)
 
                     'Do the import
-                    Dim ms As New ModelState(UCE_CustomActions.UPDATE.ImportUPTData)
+                    Dim ms As New ModelState("UCE_CustomActions.UPDATE.ImportUPTData")
                     ms.HashTable("DataSet") = dsVerify
                     ms.HashTable("ListOfSomeType") = arrTableNames
                     ms.HashTable("CallPricingGroupGUID") = currentCPGGUID
@@ -188,7 +189,7 @@ Public Class FrmImportUCEDataMenu
     End Function
 
     Private Function GetCPUGUID() As Guid
-        Dim cpgModelState As New ModelState(UCE_CallPricingGroup.LIST)
+        Dim cpgModelState As New ModelState(Unique.CAIRS.Common.Actions.UCE_CallPricingGroup.List)
         Dim cpg As New UCE_CallPricingGroup
         Dim dsCPG As New DataSet
 

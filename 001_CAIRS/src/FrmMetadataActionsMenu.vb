@@ -608,7 +608,7 @@ Public Class FrmMetadataActionsMenu
                 ' raw DBKey (child).
                 For Each metaItem In data.LstMenu
                     assocDTO = metaMenu.NewAssocDTO(True)
-                    assocDTO.ParentCategory = CByte(Core.Business.MetaDataKeySystem.MetadataCategory.Menu)
+                    assocDTO.ParentCategory = CByte(Meta.Def.SystemMetadataCategory.Menu)
                     assocDTO.ChildCategory = assocDTO.ParentCategory
                     assocDTO.ParentKey = metaItem.Key
                     assocDTO.ChildKey = metaItem.DBKey
@@ -727,7 +727,7 @@ Public Class FrmMetadataActionsMenu
 
                     Dim tree = TryCast(frmMenu, CAIRSMenuTreeForm)
                     ' Forms that are not tree forms count as not supporting custom reporting.
-                    data.SupportsGlobalReport = If(tree?.SupportsCustomReporting, False)
+                    data.SupportsGlobalReport = If(tree?.MenuModel.SupportsCustomReporting, False)
                     Dim treeController = tree?.TreeControllerForForm
                     If treeController IsNot Nothing Then
 
@@ -745,12 +745,12 @@ Public Class FrmMetadataActionsMenu
                         If frmList.IncludeBasicView Then
                             ' DoViewSelected changes CurrentModelState, which is read on the next
                             ' line.
-                            frmList.DoViewSelected("Basic Lookup")
+                            frmList.ChangeView("Basic Lookup")
                             TryAddLoadedView("Basic Lookup", frmList, frmList.CurrentModelState, metaMenu, data)
                         End If
 
                         For Each keyValue In frmList.Views
-                            frmList.DoViewSelected(keyValue.Key)
+                            frmList.ChangeView(keyValue.Key)
                             TryAddLoadedView(keyValue.Value, frmList, frmList.CurrentModelState, metaMenu, data)
                         Next
                     Else
@@ -759,7 +759,7 @@ Public Class FrmMetadataActionsMenu
                     ' A schema declared by the form takes priority. Otherwise the first view whose
                     ' cached schema has a Table, rather than only a view, is used.
                     If frmList.PrimaryRecordSchemaForMetadata IsNot Nothing Then
-                        metaMenu.PrimaryTableSchemaKey = frmList.PrimaryRecordSchemaForMetadata.TableName
+                        metaMenu.PrimaryTableSchemaKey = DirectCast(frmList.PrimaryRecordSchemaForMetadata, IClsDataDefinition).TableOrViewName
                     Else
                         For Each metaView In metaMenu.ViewList
                             If ApplicationData.MetaSchemaData.ContainsKey(metaView.SchemaKey) Then

@@ -21,16 +21,16 @@ Public Class FrmMetadataDetail
 
         Dim helper As New ControlUtilities.DockManager.Helper(Me.UltraDockManager1)
         ' Each panel shows only for its own category, so other categories hide both.
-        helper.TogglePanelVisibility(Me.grpMenuDetail, lDTO.MetadataCategory = Unique.DTO.Table.SystemMetadataMain.MetadataCategoryOption.PresentationMenu)
-        helper.TogglePanelVisibility(Me.grpDBSchema, lDTO.MetadataCategory = Unique.DTO.Table.SystemMetadataMain.MetadataCategoryOption.DBSchema)
+        helper.TogglePanelVisibility(Me.grpMenuDetail, lDTO.MetadataCategory = Unique.Meta.Def.SystemMetadataCategory.Menu)
+        helper.TogglePanelVisibility(Me.grpDBSchema, lDTO.MetadataCategory = Unique.Meta.Def.SystemMetadataCategory.DbSchema)
 
         Select Case lDTO.MetadataCategory
-            Case Unique.DTO.Table.SystemMetadataMain.MetadataCategoryOption.PresentationMenu
+            Case Unique.Meta.Def.SystemMetadataCategory.Menu
                 MenuConfigControl1.BindData(lDTO)
                 ' For menu records, the standard JSON set above is replaced by the bound view
                 ' model's Standard data, re-serialized with indentation.
                 txtStandardJSON.Text = Newtonsoft.Json.JsonConvert.SerializeObject(MenuConfigControl1.ViewModel.Standard, Newtonsoft.Json.Formatting.Indented)
-            Case Unique.DTO.Table.SystemMetadataMain.MetadataCategoryOption.DBSchema
+            Case Unique.Meta.Def.SystemMetadataCategory.DbSchema
                 SchemaRootConfigControl1.BindData(lDTO)
         End Select
 

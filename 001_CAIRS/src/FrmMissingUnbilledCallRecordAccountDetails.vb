@@ -1,3 +1,5 @@
+Imports Unique.CAIRS
+Imports Unique.CAIRS.Common
 Imports Unique.Utilities.Search
 Imports Unique.CAIRS.Common.Actions
 
@@ -89,11 +91,11 @@ Public Class FrmMissingUnbilledCallRecordAccountDetails
         ' Used only to get the column names used in the search items.
         Dim callRecord As New Unique.CAIRS.Common.Schema.View.CallRecordList
 
-        Dim cairsExtension As String = callRecord.Fn(Schema.View.CallRecordList.Fields.CAIRSExtension, False)
-        Dim siteGuidFn As String = callRecord.Fn(Schema.View.CallRecordList.Fields.SiteGroup, False)
-        Dim YearMonthFn As String = callRecord.Fn(Schema.View.CallRecordList.Fields.YearMonth, False)
+        Dim cairsExtension As String = callRecord.Fn(Schema.View.CallRecordList.Fields.Extension, False)
+        Dim siteGuidFn As String = callRecord.Fn(Schema.View.CallRecordList.Fields.SiteGUID, False)
+        Dim YearMonthFn As String = callRecord.Fn(Schema.View.CallRecordList.Fields.Year_Month, False)
 
-        Dim ImportFileGuid As String = callRecord.Fn(Schema.View.CallRecordList.Fields.ImportFileGuid, False)
+        Dim ImportFileGuid As String = callRecord.Fn(Schema.View.CallRecordList.Fields.VendorMediaImportPrjFileGUID, False)
 
 
         Dim set1 As New CAIRS.ControlUtilities.Generic.UniqueActionSet("ActiveCalls.LIST.MissingUnbilledCallRecordAccountsDetails", Nothing, Nothing, Nothing, Nothing, "Related Calls")
@@ -137,7 +139,7 @@ Public Class FrmMissingUnbilledCallRecordAccountDetails
 
         Dim bnd As Infragistics.Win.UltraWinGrid.UltraGridBand
         Dim fieldName As String
-        fieldName = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.CallTime.ToString()
+        fieldName = Unique.CAIRS.Common.Schema.View.CallRecordList.Fields.Call_Time.ToString()
         bnd = Me.grdCalls.UltraGrid.DisplayLayout.Bands(0)
         ' "t" is the short time pattern. This throws if band 0 has no CallTime column.
         bnd.Columns(fieldName).Format = "t"

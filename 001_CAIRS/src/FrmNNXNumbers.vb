@@ -33,7 +33,7 @@ Public Class FrmNumberPlanAssignedNumbers
   Protected Overrides Function LoadList_AfterDataLoaded() As Boolean
     ' The circuit_id column is formatted by NumberPlanHelper from the NumberPlanMain table passed
     ' to the constructor.
-    m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(Table.DirectoryNumberAssigned.AdditionalFields.circuit_id))
+    m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(Table.DirectoryNumberAssigned.AdditionalFields.Directory_Number))
 
     Return MyBase.LoadList_AfterDataLoaded()
   End Function
@@ -94,14 +94,15 @@ Public Class FrmNumberPlanAvailableNumbers
     m_childBandNumbers.BandCaption = "Available Numbers"
     ' These parent columns tie each child row set to its range; the range GUID is passed under the
     ' name "GUID".
-    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.dir_num_range_guid.ToString, "GUID"))
-    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.number_range.ToString))
-    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.range_type.ToString))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.NumberPlanGUID.ToString, "GUID"))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.Start_Number.ToString))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.End_Number.ToString))
+    m_childBandNumbers.ParentRowSearchColumns.Add(New UniqueModelStateItem(Schema.NumberPlanRangeOverview.Fields.Number_Type.ToString))
 
     Return treeController
   End Function
   Protected Overrides Function LoadList_AfterDataLoaded() As Boolean
-    Me.m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(Schema.NumberPlanListing.Fields.number))
+    Me.m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(Schema.NumberPlanListing.Fields.Directory_Number))
     ' Start and end numbers sit in the range band and the number column in the child band, so each
     ' is looked up in its own band.
     Me.m_helper.ApplyMaskToGridCol(Me.GridColInRange(Schema.NumberPlanRangeOverview.Fields.start_number), True)

@@ -227,10 +227,10 @@ Public Class FrmNumberPlanMain
   Private Sub AfterRowAdded_Switches(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs)
     ' New switch rows get this plan's GUID in number_plan_details, so they are saved against this
     ' plan.
-    e.rowManagerForNewRow.UpdateFieldIfFound(NumberPlanSwitchAssociation.Fields.number_plan_details.ToString, Me.GuidFieldValue)
+    e.rowManagerForNewRow.UpdateFieldIfFound(NumberPlanSwitchAssociation.Fields.NumberPlanGUID.ToString, Me.GuidFieldValue)
   End Sub
   Private Sub ValidateDialLength_Switches(sender As Object, e As UniqueGridTreeController.BeforeCellUpdateEventArgs)
-    If e.UltraGridArgs.Cell.Column.Key = NumberPlanSwitchAssociation.Fields.dial_pattern_len.ToString Then
+    If e.UltraGridArgs.Cell.Column.Key = NumberPlanSwitchAssociation.Fields.Dial_Length_In_Switch.ToString Then
       Dim dialLength = TryInteger(e.UltraGridArgs.NewValue, 0)
 
       ' Allowed dial length is 4 to 10 inclusive: 3 and 11 are rejected, 4 and 10 accepted. A
@@ -340,6 +340,36 @@ Public Class FrmNumberPlanMain
   End Property
 #End Region
 
+
+#Region " Fading sub forms "
+  ''' <summary>Shows a number list in this window and fades it in (a window of its own only; an MDI child shows at once).</summary>
+  Private Sub FadeIn(ByVal subForm As Form)
+    If subForm.TopLevel Then subForm.Opacity = 0
+    Me.ShowSubForm(subForm)
+    Me.StepOpacity(subForm, 0, 1)
+  End Sub
+
+  ''' <summary>Fades a number list out and closes it; the field that held it is cleared, so the next click opens it again.</summary>
+  Private Sub FadeOut(Of T As Form)(ByRef subForm As T)
+    If subForm Is Nothing Then Return
+    If Not subForm.IsDisposed Then
+      Me.StepOpacity(subForm, 1, 0)
+      subForm.Close()
+      subForm.Dispose()
+    End If
+    subForm = Nothing
+  End Sub
+
+  Private Sub StepOpacity(ByVal subForm As Form, ByVal fromValue As Double, ByVal toValue As Double)
+    If Not subForm.TopLevel Then Return
+    Const steps As Integer = 10
+    For i As Integer = 1 To steps
+      subForm.Opacity = fromValue + (toValue - fromValue) * i / steps
+      subForm.Refresh()
+      Threading.Thread.Sleep(20)
+    Next
+  End Sub
+#End Region
 
 #Region " Form variables "
   Private m_frmSites As FrmGenericSiteListAssoc

@@ -121,8 +121,8 @@ Public Class FrmNumberPlanManageRange
             Dim nprOverview As New NumberPlanRangeOverview
 
             With Me.amcDetails.TheGrid.DisplayLayout.Bands(0)
-                Dim fromKey As String = nprOverview.Fn(NumberPlanRangeOverview.Fields.FromNumber, False)
-                Dim toKey As String = nprOverview.Fn(NumberPlanRangeOverview.Fields.ToNumber, False)
+                Dim fromKey As String = nprOverview.Fn(NumberPlanRangeOverview.Fields.Start_Number, False)
+                Dim toKey As String = nprOverview.Fn(NumberPlanRangeOverview.Fields.End_Number, False)
                 LoadInitialData_ApplyNumberRangeEditorToColumn(.Columns(fromKey))
                 LoadInitialData_ApplyNumberRangeEditorToColumn(.Columns(toKey))
             End With
@@ -158,7 +158,7 @@ Public Class FrmNumberPlanManageRange
             'Add dummy record to avoid a transfer to control being triggered when no records have been created
             Dim newRow As DataRow = .NewRow()
             ' Carries the plan GUID so the saved row belongs to this plan.
-            newRow.Item(NumberPlanRangeOverview.Fields.DialPlanGUID.ToString) = Me.m_numberPlanGuid
+            newRow.Item(NumberPlanRangeOverview.Fields.NumberPlanGUID.ToString) = Me.m_numberPlanGuid
             newRow.Item(m_ClearSwitch) = TriState.False
             ' This row must exist because amcDetails is initialised on row 0 and SaveData reads
             ' Rows(0) of the changes.
@@ -169,8 +169,8 @@ Public Class FrmNumberPlanManageRange
 
     Private Sub SetOtherColumnProperties()
         ' False keeps the plan's literal digits in the edit mask and escapes each 9 as \9.
-        m_helper.ApplyMaskToGridCol(Me.ColInAMC(NumberPlanRangeOverview.Fields.FromNumber), False)
-        m_helper.ApplyMaskToGridCol(Me.ColInAMC(NumberPlanRangeOverview.Fields.ToNumber), False)
+        m_helper.ApplyMaskToGridCol(Me.ColInAMC(NumberPlanRangeOverview.Fields.Start_Number), False)
+        m_helper.ApplyMaskToGridCol(Me.ColInAMC(NumberPlanRangeOverview.Fields.End_Number), False)
 
         ' Delete shows only From and To, Add hides the clear switch, and Modify leaves every
         ' column visible.
@@ -181,7 +181,7 @@ Public Class FrmNumberPlanManageRange
                 Dim gridCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = colEnumerator.Current
                 With gridCol
                     Select Case .Key
-                        Case NumberPlanRangeOverview.Fields.FromNumber.ToString, NumberPlanRangeOverview.Fields.ToNumber.ToString
+                        Case NumberPlanRangeOverview.Fields.Start_Number.ToString, NumberPlanRangeOverview.Fields.End_Number.ToString
 
                         Case Else
                             .Hidden = True
@@ -245,12 +245,12 @@ Public Class FrmNumberPlanManageRange
         Dim dsCopy As DataSet = dsChanges.Copy
 
         Dim row As DataRow = dsCopy.Tables(0).Rows(0)
-        Dim fromKey As String = NumberPlanRangeOverview.Fields.FromNumber.ToString
+        Dim fromKey As String = NumberPlanRangeOverview.Fields.Start_Number.ToString
         ' The mask runs in Raw data mode, so the cell holds only the typed digits. The plan's
         ' fixed digits are merged back before saving. With mask "01##" and typed "23", the saved
         ' value is "0123".
         row.Item(fromKey) = m_helper.ApplyNumbersInMaskToRawNumber(row.Item(fromKey).ToString)
-        Dim toKey As String = NumberPlanRangeOverview.Fields.ToNumber.ToString
+        Dim toKey As String = NumberPlanRangeOverview.Fields.End_Number.ToString
         row.Item(toKey) = m_helper.ApplyNumbersInMaskToRawNumber(row.Item(toKey).ToString)
 
         model.HashTable.Item("DataSet") = dsCopy
@@ -275,9 +275,9 @@ Public Class FrmNumberPlanManageRange
         ' a new choice undoes an earlier clear.
         If e.Cell.Column.Key = m_ClearSwitch Then
             If CBool(e.Cell.Row.Cells(m_ClearSwitch).Value) Then
-                amcDetails.CurrentFieldValue(NumberPlanRangeOverview.Fields.EquipmentGUID.ToString, False, False, False) = Guid.Empty
+                amcDetails.CurrentFieldValue(NumberPlanRangeOverview.Fields.SwitchGUID.ToString, False, False, False) = Guid.Empty
             End If
-        ElseIf e.Cell.Column.Key = NumberPlanRangeOverview.Fields.EquipmentGUID.ToString Then
+        ElseIf e.Cell.Column.Key = NumberPlanRangeOverview.Fields.SwitchGUID.ToString Then
             amcDetails.CurrentFieldValue(m_ClearSwitch, True, False, False) = False
         End If
     End Sub
@@ -287,8 +287,8 @@ Public Class FrmNumberPlanManageRange
         ' Row.Update commits the row as soon as one of these values changes, rather than waiting
         ' for the cell to be left.
         If e.Cell.Column.Key = m_ClearSwitch OrElse _
-            e.Cell.Column.Key = NumberPlanRangeOverview.Fields.EquipmentGUID.ToString OrElse _
-            e.Cell.Column.Key = NumberPlanRangeOverview.Fields.NetName.ToString Then
+            e.Cell.Column.Key = NumberPlanRangeOverview.Fields.SwitchGUID.ToString OrElse _
+            e.Cell.Column.Key = NumberPlanRangeOverview.Fields.Switch_Name.ToString Then
             e.Cell.Row.Update()
         End If
     End Sub

@@ -43,11 +43,11 @@ Public Class FrmNumberPlanNumbers
                 .BandCaption = "Numbers In Number Plan"
                 ' Each range row loads its own numbers by passing its DialPlanGUID as "GUID",
                 ' together with its FromNumber and ToNumber.
-                .ParentRowSearchColumns.Add(New UniqueModelStateItem(NumberPlanRangeOverview.Fields.DialPlanGUID.ToString, "GUID"))
+                .ParentRowSearchColumns.Add(New UniqueModelStateItem(NumberPlanRangeOverview.Fields.NumberPlanGUID.ToString, "GUID"))
                 .ParentRowSearchColumns.Add( _
-                    New UniqueModelStateItem(NumberPlanRangeOverview.Fields.FromNumber.ToString))
+                    New UniqueModelStateItem(NumberPlanRangeOverview.Fields.Start_Number.ToString))
                 .ParentRowSearchColumns.Add( _
-                                New UniqueModelStateItem(NumberPlanRangeOverview.Fields.ToNumber.ToString))
+                                New UniqueModelStateItem(NumberPlanRangeOverview.Fields.End_Number.ToString))
             End With
         End With
 
@@ -61,11 +61,11 @@ Public Class FrmNumberPlanNumbers
     ''' </summary>
     Protected Overrides Function LoadList_AfterDataLoaded() As Boolean
         'check the dialpan type to work out which numbers to display
-        If Me.m_dialPlanType = Unique.DTO.Table.NumberPlanMain.DialPlanType.Main Then
+        If Me.m_dialPlanType = Unique.DTO.Table.NumberPlanMain.DialPlanType.Standard Then
             ' The default display form turns every digit of the plan mask into '#'.
-            m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(NumberPlanListing.Fields.DirectoryNumber))
-            m_helper.ApplyMaskToGridCol(Me.GridColInRange(NumberPlanRangeOverview.Fields.FromNumber))
-            m_helper.ApplyMaskToGridCol(Me.GridColInRange(NumberPlanRangeOverview.Fields.ToNumber))
+            m_helper.ApplyMaskToGridCol(Me.GridColInNumbers(NumberPlanListing.Fields.Directory_Number))
+            m_helper.ApplyMaskToGridCol(Me.GridColInRange(NumberPlanRangeOverview.Fields.Start_Number))
+            m_helper.ApplyMaskToGridCol(Me.GridColInRange(NumberPlanRangeOverview.Fields.End_Number))
 
             Return True
         End If

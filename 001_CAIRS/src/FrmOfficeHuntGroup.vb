@@ -94,7 +94,7 @@ Public Class FrmOfficeHuntGroup
 
         If m_frmMemberList Is Nothing Then
             'Note: If your not constructing, you need to pass true to the LoadList below "AlreadyLoaded".  This can also apply to other forms that need a refresh every time it is loaded.
-            m_frmMemberList = New FrmOfficeHuntGroupMembers(m_frmDetails.GuidFieldValue,CType(AMC.DisplayTable.Rows(0)(Schema.OfficeHuntGroup.Fields.ServiceProviderGUID.ToString),guid),CType(AMC.DisplayTable.Rows(0)(Schema.OfficeHuntGroup.Fields.CustomerGUID.ToString),guid))
+            m_frmMemberList = New FrmOfficeHuntGroupMembers(m_frmDetails.GuidFieldValue,CType(AMC.DisplayTable.Rows(0)(Schema.OfficeHuntGroup.Fields.SwitchGUID.ToString),guid),CType(AMC.DisplayTable.Rows(0)(Schema.OfficeHuntGroup.Fields.SiteGUID.ToString),guid))
             m_frmMemberList.MdiParent = Me
             ' When loading fails, the half-built form is disposed and the field cleared, so the
             ' next call builds it again.

@@ -30,11 +30,11 @@ Public Class FrmOfficeHuntGroupMemberDetails
         ' the text for that value. SetExtendedProperties then rebinds the grid's drop-downs.
         If detailRecordGuid = Guid.Empty Then
             m_nextPos = nextPositionNumber
-            Me(OfficeHuntGroupMember.Fields.OfficeHuntGroupMemberPosition.ToString, True) = m_nextPos
+            Me(OfficeHuntGroupMember.Fields.Position.ToString, True) = m_nextPos
             If nextLogicalStartNumberGuid <> Guid.Empty Then
-                Me(OfficeHuntGroupMember.Fields.AssignedNumberGUID.ToString, True) = nextLogicalStartNumberGuid
+                Me(OfficeHuntGroupMember.Fields.Number.ToString, True) = nextLogicalStartNumberGuid
                 Dim ds = GetDataSourceDataSet()
-                ds.Tables(Displays.DropDownTableName(OfficeHuntGroupMember.Fields.AssignedNumberGUID.ToString)).Rows.Add(New Object() {nextLogicalStartNumberGuid, nextLogicalStartNumber})
+                ds.Tables(Displays.DropDownTableName(OfficeHuntGroupMember.Fields.Number.ToString)).Rows.Add(New Object() {nextLogicalStartNumberGuid, nextLogicalStartNumber})
                 Dim dis As New Displays
                 dis.SetExtendedProperties(ds, AMC.TheGrid, False, 0, False, Nothing, 0)
             End If
@@ -108,7 +108,7 @@ Public Class FrmOfficeHuntGroupMemberDetails
     ''' OfficeHuntGroupID is hidden from the user; Load fills it from m_huntGroupGUID.
     ''' </summary>
     Private Shared Function HiddenFieldList() As List(Of String)
-        Dim returnValue As New List(Of String) From {OfficeHuntGroupMember.Fields.OfficeHuntGroupID.ToString}
+        Dim returnValue As New List(Of String) From {OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString}
         Return returnValue
     End Function
 
@@ -121,7 +121,7 @@ Public Class FrmOfficeHuntGroupMemberDetails
 
     Private Sub FrmAddHuntGroupMember_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Links the member to its hunt group before any editing.
-        Me(OfficeHuntGroupMember.Fields.OfficeHuntGroupID.ToString, False) = m_huntGroupGUID
+        Me(OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString, False) = m_huntGroupGUID
 
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmOfficeHuntGroupMemberDetails))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -129,9 +129,9 @@ Public Class FrmOfficeHuntGroupMemberDetails
         Displays.MakeDropDown(DataSetInModel, AMC.TheGrid)
 
         ' These two number fields are left out of the generic drop-down retrieval.
-        Dim dontRetrieveDropDown As New Collections.Specialized.StringCollection
-        dontRetrieveDropDown.Add(OfficeHuntGroupMember.Fields.AssignedNumberGUID.ToString)
-        dontRetrieveDropDown.Add(OfficeHuntGroupMember.Fields.ForwardToNumberGUID.ToString)
+        Dim dontRetrieveDropDown As New List(Of String)
+        dontRetrieveDropDown.Add(OfficeHuntGroupMember.Fields.Number.ToString)
+        dontRetrieveDropDown.Add(OfficeHuntGroupMember.Fields.Forward_Number.ToString)
 
         AMC.DontRetrieveDropDown = dontRetrieveDropDown
 
@@ -155,12 +155,12 @@ Public Class FrmOfficeHuntGroupMemberDetails
             Dim assignedGuid As Guid
             Dim forwardToGuid As Guid
 
-            If Not dr(OfficeHuntGroupMember.Fields.AssignedNumberGUID.ToString) Is DBNull.Value Then
-                assignedGuid = CType(dr(OfficeHuntGroupMember.Fields.AssignedNumberGUID.ToString), Guid)
+            If Not dr(OfficeHuntGroupMember.Fields.Number.ToString) Is DBNull.Value Then
+                assignedGuid = CType(dr(OfficeHuntGroupMember.Fields.Number.ToString), Guid)
             End If
 
-            If Not dr(OfficeHuntGroupMember.Fields.ForwardToNumberGUID.ToString) Is DBNull.Value Then
-                forwardToGuid = CType(dr(OfficeHuntGroupMember.Fields.ForwardToNumberGUID.ToString), Guid)
+            If Not dr(OfficeHuntGroupMember.Fields.Forward_Number.ToString) Is DBNull.Value Then
+                forwardToGuid = CType(dr(OfficeHuntGroupMember.Fields.Forward_Number.ToString), Guid)
             End If
 
             If assignedGuid = forwardToGuid Then
@@ -176,7 +176,7 @@ Public Class FrmOfficeHuntGroupMemberDetails
 
 
                     ' Queues the member insert script, keyed on AssignedNumberGUID.
-                    f.ScriptParameters1.AddScriptToCollection("OfficeHuntGroupMember", SwitchScriptTableAssoc.DataRowState.Added, m_switchGuid, 0, 0, SetTypeButton.ButtonType.None, "OfficeHuntGroupMember", OfficeHuntGroupMember.Fields.AssignedNumberGUID.ToString, True, Nothing, 0)
+                    f.ScriptParameters1.AddScriptToCollection("OfficeHuntGroupMember", SwitchScriptTableAssoc.DataRowState.Added, m_switchGuid, 0, 0, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, "OfficeHuntGroupMember", OfficeHuntGroupMember.Fields.Number.ToString, True, Nothing, 0)
 
                     Dim ssp As New SwitchScriptParameter
                     Dim scriptsAndParams = f?.ScriptParameters1?.ScriptsAndParams

@@ -42,12 +42,12 @@ Partial Public Class FrmOfficeHuntGroupMembers
             'Loop through the grid rows and find the maximum button assignment in the chain
             For Each row As UltraGridRow In GridControl1.UltraGrid.Rows
                 'The last button assignment in the chain will have the highest location
-                If maxLocationInChain < CInt(row.Cells.Item(OfficeHuntGroupMember.Fields.SequenceNumber.ToString).Value) Then
+                If maxLocationInChain < CInt(row.Cells.Item(OfficeHuntGroupMember.Fields.Position.ToString).Value) Then
                     ' The strict less-than keeps the first row when sequence numbers tie, and rows
                     ' numbered zero or below are never chosen.
                     rowWithMaxLocation = row
-                    maxLocationInChain = CInt(row.Cells.Item(OfficeHuntGroupMember.Fields.SequenceNumber.ToString).Value)
-                    maxSchedBtnLoc = row.Cells.Item(OfficeHuntGroupMember.Fields.ScheduledButtonLocationFD.ToString).Value
+                    maxLocationInChain = CInt(row.Cells.Item(OfficeHuntGroupMember.Fields.Position.ToString).Value)
+                    maxSchedBtnLoc = row.Cells.Item(OfficeHuntGroupMember.Fields.Number.ToString).Value
                 End If
             Next row
         End If
@@ -56,14 +56,14 @@ Partial Public Class FrmOfficeHuntGroupMembers
         Dim ds As DataSet = Me.GetDataSourceDataSet
         ' The drop-down table sits in the same DataSet as the grid's data, which is why the
         ' DataSet is resolved first. The filter maps the key guid to its display text.
-        Dim schButtonRows() As DataRow = ds.Tables(Displays.DropDownTableName(OfficeHuntGroupMember.Fields.ScheduledButtonLocationFD.ToString)).Select("ValueKEY='" & maxSchedBtnLoc.ToString & "'")
+        Dim schButtonRows() As DataRow = ds.Tables(Displays.DropDownTableName(OfficeHuntGroupMember.Fields.Number.ToString)).Select("ValueKEY='" & maxSchedBtnLoc.ToString & "'")
         If schButtonRows.Length > 0 Then
             strHuntGroupMember = schButtonRows(0).Item("DataVALUE").ToString
         End If
 
         Dim dlg As New FrmOfficeHuntGroupMemberDetails(recordGuid, m_searchGuid, _
             m_switchGuid, m_siteGuid, maxLocationInChain + 1, maxSchedBtnLoc, _
-            strHuntGroupMember)
+            strHuntGroupMember, GetUseWopr())
         ' The list reloads only on OK, so a cancelled dialog leaves the grid as it was.
         If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             LoadList(SearchGuid)
@@ -125,7 +125,7 @@ Partial Public Class FrmOfficeHuntGroupMembers
         ' rowIndex is the record's position in the list table and becomes the script's button
         ' number. It stays 0 when the guid is not found.
         For Each row As DataRow In DataSetForList.Tables(0).Rows
-            If recordGuid = DirectCast(row.Item(OfficeHuntGroupMember.Fields.OfficeHuntGroupMemberGuid.ToString), Guid) Then
+            If recordGuid = DirectCast(row.Item(OfficeHuntGroupMember.Fields.GUID.ToString), Guid) Then
                 rowIndex = DataSetForList.Tables(0).Rows.IndexOf(row)
                 Exit For
             End If
@@ -140,7 +140,7 @@ Partial Public Class FrmOfficeHuntGroupMembers
                 Dim frmSwitchSreen As New FrmSwitchScriptDialog(DataSetForList, m_switchGuid, Guid.Empty, False)
                 ' Requests the delete script for this record with script category 0, Location as
                 ' button type and rowIndex as button number.
-                frmSwitchSreen.ScriptParameters1.AddScriptToCollection("OfficeHuntGroupMember", Schema.SwitchScriptTableAssoc.DataRowState.Deleted, m_switchGuid, 0, rowIndex, Unique.DTO.Table.SetTypeButton.ButtonType.Location, "OfficeHuntGroupMember", OfficeHuntGroupMember.Fields.OfficeHuntGroupMemberGuid.ToString)
+                frmSwitchSreen.ScriptParameters1.AddScriptToCollection("OfficeHuntGroupMember", Schema.SwitchScriptTableAssoc.DataRowState.Deleted, m_switchGuid, 0, rowIndex, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, "OfficeHuntGroupMember", OfficeHuntGroupMember.Fields.GUID.ToString, True)
                 ' The new instance is only used for its TableName and Fn field names.
                 With New Schema.SwitchScriptParameter
                     'Filter this down to CAIRS parameters which map to switch parameters
@@ -211,6 +211,24 @@ Partial Public Class FrmOfficeHuntGroupMembers
 
         Return True
     End Function
+    ''' <summary>
+    ''' Reads the Use_Wopr switch setting (whether changes are sent to the switch). Any failure
+    ''' shows the error and yields False.
+    ''' </summary>
+    Private Function GetUseWopr() As Boolean
+        Try
+            Dim ms As New Unique.Utilities.ModelState("SystemSettings.SELECT")
+            ms.HashTable.Add("Setting_Name", "Use_Wopr")
+            ms.HashTable.Add("Category", "Switch")
+            WinController.TransferControl(ms)
+            Dim ds As DataSet = CType(ms.HashTable("DataSet"), DataSet)
+            Return CType(ds.Tables(0).Rows(0).Item(Unique.CAIRS.Common.Schema.SystemSettings.Fields.Setting_Value.ToString), Boolean)
+        Catch ex As Exception
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+            Return False
+        End Try
+    End Function
+
     ''' <summary>
     ''' groupGuid becomes the search key that LoadList uses for this group's members.
     ''' </summary>

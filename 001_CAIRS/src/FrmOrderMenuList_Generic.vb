@@ -332,7 +332,7 @@ Public Class FrmOrderMenuList_Generic
 
 
     masterGroup.AddItemToSearch(New Item(schema.FnCurrentStatus(False), "=", Unique.DTO.Table.WorkOrderMain.CurrentStatus.Open, DbType.Int32, "", SimpleSqlFunctionType.None))
-    masterGroup.AddGroupToSearch(Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.BuildWorkCenterSearch(schema.FnWorkCenterGUID(False)))
+    masterGroup.AddGroupToSearch(DirectCast(Unique.Framework.SystemSetting.Data.ApplicationData.Privileges, Unique.CAIRS.Common.Privileges).BuildWorkCenterSearch(schema.FnWorkCenterGUID(False)))
 
 
     If limitToUser Then

@@ -48,14 +48,14 @@ Public Class FrmPaymentHistoryMenu2
         myList.ViewList.Add(mc_SimpleView)
         ' Other view names are used as the group-by field name, so they must match column names
         ' exactly.
-        myList.ViewList.Add(Fields.PaymentDate.ToString)
+        myList.ViewList.Add(Fields.Received_Date.ToString)
         myList.ViewList.Add(Fields.Fiscal_Year.ToString)
         myList.ViewList.Add(Fields.Program.ToString)
         myList.ViewList.Add(Fields.PayerCode.ToString)
-        myList.ViewList.Add(Fields.DollarAmountDue.ToString)
+        myList.ViewList.Add(Fields.Amount_Due.ToString)
         myList.ViewList.Add(Fields.PayerClass.ToString)
         myList.ViewList.Add(Fields.NumberOfPayments.ToString)
-        myList.ViewList.Add(Fields.DollarAmountCollected.ToString)
+        myList.ViewList.Add(Fields.Net_Payment.ToString)
         myList.ViewList.Add(Fields.State.ToString)
         Return myList
     End Function
@@ -101,11 +101,11 @@ Public Class FrmPaymentHistoryMenu2
     ''' </summary>
     Protected Overrides Sub AfterTreeDataLoaded()
 
-        Dim sPaymentFiscalYear As String = BillingAccountFundingListSummary.Fields.FiscalYear.ToString
-        Dim sPaymentDollarAmountDue As String = BillingAccountFundingListSummary.Fields.DollarAmountDue.ToString
-        Dim sPaymentAmounttCollected As String = BillingAccountFundingListSummary.Fields.DollarAmountCollected.ToString
+        Dim sPaymentFiscalYear As String = Fields.Fiscal_Year.ToString
+        Dim sPaymentDollarAmountDue As String = BillingAccountFundingListSummary.Fields.Total_Amount_Due.ToString
+        Dim sPaymentAmounttCollected As String = BillingAccountFundingListSummary.Fields.Total_Amount_Collected.ToString
 
-        Dim sPaymentCount As String = Fields.PaymentCount.ToString
+        Dim sPaymentCount As String = BillingAccountFundingListSummary.Fields.Transactions.ToString
 
 
 

@@ -196,10 +196,10 @@ Public Class FrmPhoneBookDetail
 
             Select Case columnKey
                 Case phoneBookTable.FnTelephoneNumber(False)
-                    Dim fieldTelephoneNumber As String = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_TELEPHONE_NUMBER, False)))
-                    Dim fieldTelephoneNumberAlt As String = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_ALT_TELEPHONE_NUMBER, False)))
+                    Dim fieldTelephoneNumber As String = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Directory_Number, False)))
+                    Dim fieldTelephoneNumberAlt As String = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Alt_Number, False)))
                     ' A missing or unparsable alternate reason is treated as 0.
-                    Dim fieldTelephoneNumberAltReason As Byte = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_ALT_REASON_ID, False), True, False, False), 0)
+                    Dim fieldTelephoneNumberAltReason As Byte = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Publishing, False), True, False, False), 0)
                     itemViewModel.SecondValue = SwitchDirLineListing.ResolveTelephoneNumber(fieldTelephoneNumber, fieldTelephoneNumberAlt, fieldTelephoneNumberAltReason)
                     ' When the device uses its alternate number, that alternate column is the one
                     ' synced in either direction. Otherwise the phone book number cannot be pushed
@@ -207,26 +207,26 @@ Public Class FrmPhoneBookDetail
                     If Not itemViewModel.ValuesMatch Then
                         If compareAction = ComparisonOption.AcceptPhoneBook Then
                             If SwitchDirLineListing.UseAltNumber(fieldTelephoneNumber, fieldTelephoneNumberAlt, fieldTelephoneNumberAltReason) Then
-                                fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_ALT_TELEPHONE_NUMBER, False)
+                                fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Alt_Number, False)
                             Else
                                 fieldNameTarget = columnLabel & " - This value must be updated from Configured Sets, unless it is an alternate number."
                             End If
                         ElseIf compareAction = ComparisonOption.AcceptSetDevice Then
                             If SwitchDirLineListing.UseAltNumber(fieldTelephoneNumber, fieldTelephoneNumberAlt, fieldTelephoneNumberAltReason) Then
-                                fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_ALT_TELEPHONE_NUMBER, False)
+                                fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Alt_Number, False)
                             Else
-                                fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_TELEPHONE_NUMBER, False)
+                                fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Directory_Number, False)
                             End If
                         End If
                     End If
 
                 Case phoneBookTable.FnJobTitle(False)
-                    fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_PERSONAL_TITLE, False)
+                    fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Job_Description, False)
                 Case phoneBookTable.FnKeyword(False)
-                    fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Keyword, False)
+                    fieldNameSource = directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Key_Word, False)
                 Case phoneBookTable.FnPublishListing(False)
-                    Dim fieldTelephoneNumber As String = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_ALT_TELEPHONE_NUMBER, False)))
-                    Dim fieldReasonState As Byte = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Navis_ALT_REASON_ID, False), True, False, False), 0)
+                    Dim fieldTelephoneNumber As String = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Alt_Number, False)))
+                    Dim fieldReasonState As Byte = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.Publishing, False), True, False, False), 0)
                     Dim booleanPhoneBook As Boolean = ConvHelper.TryBoolean(amcPhoneBook.CurrentFieldValue(columnKey, True, False, False), False)
                     Dim booleanSetDevice As Boolean = SwitchDirLineListing.ResolveIsPublished(fieldReasonState, fieldTelephoneNumber)
                     ' The publish flag is computed from the alternate reason and alternate number,
@@ -253,7 +253,7 @@ Public Class FrmPhoneBookDetail
                     ' site. Comparing with LoadData skips this check.
                     If compareAction <> ComparisonOption.LoadData AndAlso Not itemViewModel.ValuesMatch Then
                         Dim fieldSiteGuidPhoneBook As Guid = GuidHelper.ObjectToGuid(amcPhoneBook.CurrentFieldValue(phoneBookTable.FnSiteGUID(False), True, False, False))
-                        Dim fieldSiteGuidSetDevice As Guid = GuidHelper.ObjectToGuid(amcSetDevice.CurrentFieldValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.BuildingSiteGUID, False), True, False, False))
+                        Dim fieldSiteGuidSetDevice As Guid = GuidHelper.ObjectToGuid(amcSetDevice.CurrentFieldValue(directoryLineTable.Fn(DirectoryLinePhoneBookLookup.Fields.SiteGUID, False), True, False, False))
                         If fieldSiteGuidPhoneBook <> fieldSiteGuidSetDevice Then
                             fieldNameTarget = columnLabel & " - This value cannot be updated when the site does not match."
                         End If
@@ -362,11 +362,11 @@ Public Class FrmPhoneBookDetail
                     Dim fieldTelephoneNumber As String
                     Dim fieldTelephoneNumberReasonId As Byte
                     If isAs5300 Then
-                        fieldTelephoneNumber = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.Nadacs_TELEPHONE_NUMBER, False)))
-                        fieldTelephoneNumberReasonId = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.Nadacs_ALT_REASON_ID, False), True, False, False), 0)
+                        fieldTelephoneNumber = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.Directory_Number, False)))
+                        fieldTelephoneNumberReasonId = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.Publishing, False), True, False, False), 0)
                     Else
-                        fieldTelephoneNumber = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Cdppi_TELEPHONE_NUMBER, False)))
-                        fieldTelephoneNumberReasonId = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Nccommentdnd_ALT_REASON_ID, False), True, False, False), 0)
+                        fieldTelephoneNumber = StringManip.ObjectToString(amcSetDevice.CurrentCellValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Directory_Number, False)))
+                        fieldTelephoneNumberReasonId = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Publishing, False), True, False, False), 0)
                     End If
                     itemViewModel.SecondValue = fieldTelephoneNumber
                     ' For AS5300 and Cisco the number is never written from the phone book. In the
@@ -376,9 +376,9 @@ Public Class FrmPhoneBookDetail
                             fieldNameTarget = columnLabel & " - This value must be updated from Configured Sets."
                         ElseIf compareAction = ComparisonOption.AcceptSetDevice Then
                             If isAs5300 Then
-                                fieldNameSource = as5300Table.Fn(As5300PhoneBookLookup.Fields.Nadacs_TELEPHONE_NUMBER, False)
+                                fieldNameSource = as5300Table.Fn(As5300PhoneBookLookup.Fields.Directory_Number, False)
                             Else
-                                fieldNameSource = ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Cdppi_TELEPHONE_NUMBER, False)
+                                fieldNameSource = ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Directory_Number, False)
                             End If
                         End If
                     End If
@@ -387,10 +387,10 @@ Public Class FrmPhoneBookDetail
                     Dim booleanSetDevice As Boolean
                     Dim fieldDndReason As Byte
                     If isAs5300 Then
-                        fieldDndReason = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.Nadacs_ALT_REASON_ID, False), True, False, False), 0)
+                        fieldDndReason = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.Publishing, False), True, False, False), 0)
                         booleanSetDevice = SwitchAs5300Listing.ResolveIsPublished(fieldDndReason)
                     Else
-                        fieldDndReason = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Nccommentdnd_ALT_REASON_ID, False), True, False, False), 0)
+                        fieldDndReason = ConvHelper.TryByte(amcSetDevice.CurrentFieldValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.Publishing, False), True, False, False), 0)
                         booleanSetDevice = SwitchCiscoListing.ResolveIsPublished(fieldDndReason)
                     End If
                     ' Same rule as for directory lines: the device publish state comes from the
@@ -415,9 +415,9 @@ Public Class FrmPhoneBookDetail
                         Dim fieldSiteGuidPhoneBook As Guid = GuidHelper.ObjectToGuid(amcPhoneBook.CurrentFieldValue(phoneBookTable.FnSiteGUID(False), True, False, False))
                         Dim fieldSiteGuidSetDevice As Guid
                         If isAs5300 Then
-                            fieldSiteGuidSetDevice = GuidHelper.ObjectToGuid(amcSetDevice.CurrentFieldValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.BuildingSiteGUID, False), True, False, False))
+                            fieldSiteGuidSetDevice = GuidHelper.ObjectToGuid(amcSetDevice.CurrentFieldValue(as5300Table.Fn(As5300PhoneBookLookup.Fields.SiteGUID, False), True, False, False))
                         Else
-                            fieldSiteGuidSetDevice = GuidHelper.ObjectToGuid(amcSetDevice.CurrentFieldValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.BuildingSiteGUID, False), True, False, False))
+                            fieldSiteGuidSetDevice = GuidHelper.ObjectToGuid(amcSetDevice.CurrentFieldValue(ciscoTable.Fn(CiscoPhoneBookLookup.Fields.SiteGUID, False), True, False, False))
                         End If
                         If fieldSiteGuidPhoneBook <> fieldSiteGuidSetDevice Then
                             fieldNameTarget = columnLabel & " - This value cannot be updated when the site does not match."

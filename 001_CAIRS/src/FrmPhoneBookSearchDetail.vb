@@ -64,14 +64,14 @@ Partial Public Class FrmPhoneBookSearchDetail
         If m_searchTagSearchAll Then
             ' With the search-all option on, isExactTag is ignored and the title goes into
             ' SearchAll without the "=" prefix.
-            amcSearch.CurrentFieldValue(CType(Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields.SearchAll, Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields).ToString(), True) = title
+            amcSearch.CurrentFieldValue(CType(Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields.Search_All, Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields).ToString(), True) = title
         Else
             If isExactTag Then
                 ' An exact tag is sent with an "=" prefix, while a searched title goes in as it
                 ' stands.
-                amcSearch.CurrentFieldValue(CType(Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields.SearchKey, Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields).ToString(), True) = "=" & title
+                amcSearch.CurrentFieldValue(CType(Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields.Frequent_Search_Tag, Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields).ToString(), True) = "=" & title
             Else
-                amcSearch.CurrentFieldValue(CType(Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields.SearchKey, Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields).ToString(), True) = title
+                amcSearch.CurrentFieldValue(CType(Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields.Frequent_Search_Tag, Unique.CAIRS.Common.Schema.PhoneBookSearchCriteria.Fields).ToString(), True) = title
             End If
         End If
         LoadResultsAsync()
@@ -121,13 +121,13 @@ Partial Public Class FrmPhoneBookSearchDetail
             ' an auto-fill entry keep their values.
             If autoFillField.TryGetValue(column.ColumnName, autoFillOption) Then
                 Select Case autoFillOption.AllowFill
-                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.None
+                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.Never
                         fillValue = False
-                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.Yes
+                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.Always
                         fillValue = True
-                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.UnlessNull
+                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.CopyAdd
                         fillValue = True
-                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.KeepNull
+                    Case Unique.CAIRS.Common.Display.Interfaces.DisplayItemBase.AutoFillField.FillOption.CopyAddOther
                         fillValue = False
                 End Select
             End If

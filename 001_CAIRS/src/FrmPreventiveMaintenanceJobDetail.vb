@@ -422,10 +422,10 @@ Public Class FrmPreventiveMaintenanceJobDetail
         Select Case recordLog.RecordType
             ' Work orders and permanent requests both open in FrmParent_WorkOrderMain; the second
             ' constructor argument is True only for permanent requests.
-            Case Unique.CoreBase.Enums.RecordTypeConstants.WorkOrder
+            Case Unique.DTO.Table.PreventiveMaintenanceJobProcessRecordLog.RecordType.Work_Order
                 Dim frm As New FrmParent_WorkOrderMain(Nothing, False, Nothing)
                 frm.ShowForm(recordLog.CreatedRecordGUID)
-            Case Unique.CoreBase.Enums.RecordTypeConstants.PermanentRequest
+            Case Unique.DTO.Table.PreventiveMaintenanceJobProcessRecordLog.RecordType.Trouble_Ticket
                 Dim frm As New FrmParent_WorkOrderMain(Nothing, True, Nothing)
                 frm.ShowForm(recordLog.CreatedRecordGUID)
             ' Every other record type only shows a message.

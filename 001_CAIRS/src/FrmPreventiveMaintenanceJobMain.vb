@@ -85,27 +85,27 @@ Public Class FrmPreventiveMaintenanceJobMain : Inherits FrmGenericEditMain
             Case CustomKeys.ViewAccounts
                 ShowComponents(woDataComponents.componentType.account)
             Case CustomKeys.ViewAS5300Phones
-                ShowComponents(woDataComponents.componentType.as5300phone)
+                ShowComponents(woDataComponents.componentType.AS5300Set)
             Case CustomKeys.ViewAuthCodes
-                ShowComponents(woDataComponents.componentType.authcode)
+                ShowComponents(woDataComponents.componentType.Auth_Code)
             Case CustomKeys.ViewCellPhones
-                ShowComponents(woDataComponents.componentType.cellphone)
+                ShowComponents(woDataComponents.componentType.Cell_Phone)
             Case CustomKeys.ViewCircuits
                 ShowComponents(woDataComponents.componentType.circuit)
             Case CustomKeys.ViewCiscoPhones
-                ShowComponents(woDataComponents.componentType.ciscophone)
+                ShowComponents(woDataComponents.componentType.CiscoSet)
             Case CustomKeys.ViewGeneralTasks
-                ShowComponents(woDataComponents.componentType.gentask)
+                ShowComponents(woDataComponents.componentType.General)
             Case CustomKeys.ViewLandRadios
-                ShowComponents(woDataComponents.componentType.landradio)
+                ShowComponents(woDataComponents.componentType.Land_Radio)
             Case CustomKeys.ViewHardware
-                ShowComponents(woDataComponents.componentType.woHardware)
+                ShowComponents(woDataComponents.componentType.Hardware)
             Case CustomKeys.ViewStandardSetDevice
-                ShowComponents(woDataComponents.componentType.woStandardSetDevice)
+                ShowComponents(woDataComponents.componentType.Standard_Set_Device)
             Case CustomKeys.ViewBulkImportProject
-                ShowComponents(woDataComponents.componentType.woBulkImportProjects)
+                ShowComponents(woDataComponents.componentType.Bulk_Import_Project)
             Case CustomKeys.ViewSetDevices
-                ShowComponents(woDataComponents.componentType.setDevice)
+                ShowComponents(woDataComponents.componentType.Set_Device)
             Case CustomKeys.ViewSubscribers
                 ShowComponents(woDataComponents.componentType.subscriber)
             Case CustomKeys.CreateSchedule

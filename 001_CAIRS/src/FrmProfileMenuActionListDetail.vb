@@ -69,7 +69,7 @@ Public Class FrmProfileMenuActionListDetail
         Dim msSelectTree As New ModelState("Profiles.SELECT.SelectMenuAssociation")
         ' Only menu associations for mc_SystemIDCairsDotNet are selected.
         msSelectTree.HashTable.Add(schMenu.Fn(ProfileMenuAssociation.Fields.SystemID, False), mc_SystemIDCairsDotNet)
-        msSelectTree.HashTable.Add(schMenu.PrimaryKeySingleField.FieldName, Me.m_profileGuid)
+        msSelectTree.HashTable.Add(schMenu.Fn(ProfileMenuAssociation.Fields.GUID, False), Me.m_profileGuid)
         ms.ModelList.Add(msSelectTree)
 
         ' Select action associations
@@ -304,7 +304,7 @@ Public Class FrmProfileMenuActionListDetail
                         drThis = dtThisMenu.NewRow()
 
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.MenuKEY, False)) = key
-                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.Disabled, False)) = False
+                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.Enabled, False)) = True
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.ProfileGUID, False)) = Me.m_profileGuid
                         ' This is the same value as mc_SystemIDCairsDotNet, which was used to
                         ' select the existing rows.
@@ -312,7 +312,7 @@ Public Class FrmProfileMenuActionListDetail
                         drThis(schMenu.Fn(ProfileMenuAssociation.Fields.IsDataUpdatePending, False)) = True
 
                         ' And assign new pk 
-                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.MenuKey, False)) = Guid.NewGuid
+                        drThis(schMenu.Fn(ProfileMenuAssociation.Fields.GUID, False)) = Guid.NewGuid
 
                         dtThisMenu.Rows.Add(drThis)
 
@@ -721,6 +721,26 @@ Public Class FrmProfileMenuActionListDetail
 
         Dim [implements] As New ImplementsIActionWorkCenterAssociation(actionClass)
         Me.BuildDataActionGroupObjects__AddActionByType([implements], dtGroupActions, className, schActionSecurity, records)
+    End Sub
+
+
+    ''' <summary>
+    ''' Adds the group row of one interface an action class implements: the class, its group name
+    ''' and the interface's security type, with each operation the interface defines not allowed
+    ''' until the profile's stored actions are merged in (MergeActionRecordsIntoGroup); the
+    ''' operations it does not define stay empty.
+    ''' </summary>
+    Private Sub BuildDataActionGroupObjects__AddActionByType(ByVal [implements] As IActionImplementationBase, ByVal dtGroupActions As DataTable, ByVal className As String, ByVal schActionSecurity As ActionSecurity, ByVal records As GroupActionRecords)
+        Dim drGroup As DataRow = dtGroupActions.NewRow()
+        drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.RootAction)) = className
+        drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Action_Group_Name)) = [implements].ActionGroupName
+        drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Group_Type)) = CInt([implements].SecurityType)
+        If [implements].HasList Then drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_List)) = False
+        If [implements].HasSelect Then drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Select)) = False
+        If [implements].HasUpdate Then drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Update)) = False
+        If [implements].HasInsert Then drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Add)) = False
+        If [implements].HasDelete Then drGroup(schActionSecurity.Fn(Unique.DTO.Table.ActionSecurity.Fields.Allow_Delete)) = False
+        records.AddGroup([implements].SecurityType, drGroup)
     End Sub
 
 #End Region
@@ -1329,7 +1349,7 @@ Public Class FrmProfileMenuActionListDetail
         End Class
 
         Public Shared Function InitializeRelatedMenuTable(ByVal schAssoc As Unique.CAIRS.Common.Schema.ActionSecurityMenuAssoc) As DataTable
-            Return Utility.GetDataTableFromSchema(schAssoc, False, False)
+            Return Schema.Helpers.Utility.GetDataTableFromSchema(schAssoc, False, False)
         End Function
         Public Sub BuildRelatedMenuTable(ByVal dtMenuAssoc As DataTable, ByVal schAssoc As Unique.CAIRS.Common.Schema.ActionSecurityMenuAssoc, ByVal dictObjMenu As Dictionary(Of String, MenuItem), ByVal securityType As Unique.DTO.Table.ActionSecurity.SecurityObjectType)
             For Each kvp As KeyValuePair(Of String, List(Of ActionSecurityItem)) In Me.m_dictMenus
@@ -1354,11 +1374,11 @@ Public Class FrmProfileMenuActionListDetail
                     drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Action_Category)) = actionMenuAssoc.CategoryName
 
                     If actionMenuAssoc.Security.IsLimitedToSingleKey Then
-                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_InterfaceObjectName)) = StringManip.FormatVariableNameForDisplay(actionMenuAssoc.Security.SingleKeyTypeField.ToString)
-                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_InterfaceObjectTypeName)) = StringManip.FormatVariableNameForDisplay(actionMenuAssoc.Security.SingleKeyTypeInterfaceObjectType.ToString)
+                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Related_Action_Type)) = StringManip.FormatVariableNameForDisplay(actionMenuAssoc.Security.SingleKeyTypeField.ToString)
+                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Related_Group_Type)) = StringManip.FormatVariableNameForDisplay(actionMenuAssoc.Security.SingleKeyTypeInterfaceObjectType.ToString)
                     Else
-                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_InterfaceObjectName)) = "(all)"
-                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.SYSTEM_InterfaceObjectTypeName)) = "(all)"
+                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Related_Action_Type)) = "(all)"
+                        drNew(schAssoc.Fn(ActionSecurityMenuAssoc.Fields.Related_Group_Type)) = "(all)"
                     End If
 
                     dtMenuAssoc.Rows.Add(drNew)

@@ -114,7 +114,7 @@ Public Class FrmRecordLayoutTabDetail
         m_treePreview = New CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController(
             CntCurrent.grdPickList.uGrid,
             New CAIRS.ControlUtilities.Generic.UniqueActionSet(Unique.Framework.SystemSetting.Data.ApplicationData.MetaHelper.GenerateReportActionKey, Nothing, Nothing, Nothing, Nothing, Nothing))
-        Dim modelItemList As List(Of Unique.Utilities.UniqueModelStateItem) = Unique.Framework.SystemSetting.Data.ApplicationData.MetaHelper.BuildGenerateReportModelItemList(gridKey, m_recordTypeKey, Unique.Meta.Def.SystemMetadataCategory.EventReport)
+        Dim modelItemList As List(Of Unique.Utilities.UniqueModelStateItem) = Unique.Framework.SystemSetting.Data.ApplicationData.MetaHelper.BuildGenerateReportModelItemList(gridKey, m_recordTypeKey, Unique.Meta.Def.SystemMetadataCategory.RecordActivity)
         ' Filters the report to the parent record's GUID.
         modelItemList.Add(Unique.Utilities.UniqueModelStateItem.CreateForConstant("GUID", searchGuid))
 

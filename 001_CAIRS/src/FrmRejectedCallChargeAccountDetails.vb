@@ -21,7 +21,7 @@ Public Class FrmRejectedCallChargeAccountDetails
 
 #Region "Constructor"
     Public Sub New()
-        MyBase.New(New ConfiguredItemByAccount, Nothing, False)
+        MyBase.New(New Unique.CAIRS.Common.Actions.ConfiguredItemByAccount, Nothing, False)
         InitializeComponent()
         ' This has to follow InitializeComponent, because amcBilledAssn is created there. The base
         ' class then loads and saves the billed assignment through it.
@@ -57,7 +57,7 @@ Public Class FrmRejectedCallChargeAccountDetails
     Private Sub LoadCalls()
 
         Dim vcharge As New VendorInvoiceCallChargeDetailUnbilled
-        Dim DirectoryNumberFieldname As String = vcharge.Fn(VendorInvoiceCallChargeDetailUnbilled.Fields.DialedDirectoryNumber, False)
+        Dim DirectoryNumberFieldname As String = vcharge.Fn(VendorInvoiceImportedChargeDetailAll.Fields.Item_Number_or_Name, False)
         Dim AccountGuidFieldname As String = vcharge.Fn(VendorInvoiceImportedChargeDetailAll.Fields.DialedDirectoryNumberAccountGUID, False)
 
         Dim actions As UniqueActionSet
@@ -118,7 +118,7 @@ Public Class FrmRejectedCallChargeAccountDetails
         ObjectHelper.DisposeExistingObject(Me.m_treeSets)
         Me.m_treeSets = Nothing
 
-        Dim mgr As New SetManagement
+        Dim mgr As New Unique.CAIRS.Common.Actions.SetManagement
         Me.m_treeSets = New UniqueGridTreeController(Me.grdSets.UltraGrid, New UniqueActionSet(mgr.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
 
         Dim vset As New SetManagementList
@@ -158,7 +158,7 @@ Public Class FrmRejectedCallChargeAccountDetails
         Me.m_treeCellPhones = Nothing
         Dim mgr As New Unique.CAIRS.Common.Actions.CellPhone
         Me.m_treeCellPhones = New UniqueGridTreeController(Me.grdCellPhones.UltraGrid, New UniqueActionSet(mgr.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
-        Dim lst As ICellPhoneList = mgr.DisplayList
+        Dim lst As Unique.DTO.View.CellPhoneList.SchemaName = mgr.DisplayList
         Dim telfn As String = lst.FnTelephoneNumber(False)
         Dim searchGroup As New Search.Group(Search.SearchOperator.And)
         searchGroup.AddItemToSearch(New Search.Item(telfn, "=", m_params.DirectoryNumber, DbType.String, "", Search.SimpleSqlFunctionType.None))
@@ -295,7 +295,7 @@ Public Class FrmRejectedCallChargeAccountDetails
     End Function
 
     Private Function GetCurrentCustomerCode() As Guid
-        Return GuidHelper.ObjectToGuid(Me.amcBilledAssn.CurrentFieldValue(BilledAssignment.Fields.CustomerCodeGUID.ToString, True, False, False))
+        Return GuidHelper.ObjectToGuid(Me.amcBilledAssn.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.CustomerCodeGUID.ToString, True, False, False))
     End Function
 
     Private Shared SyncAccountMonitor As UICore.SingleServiceMonitor

@@ -65,7 +65,7 @@ Public Class FrmRemedyInterfaceDetail
 
         Dim action As New UniqueActionSet(New Unique.CAIRS.Common.Actions.RemedyInterfaceFields(), "Field Mapping")
 
-        m_treeFields = New UniqueGridTreeController(grdFields, action)
+        m_treeFields = New UniqueGridTreeController(grdFields.UltraGrid, action)
         m_treeFields.UseLoadOnDemand = False
         m_treeFields.PreventUserDelete = False
         m_treeFields.LoadDataAsync(Me.GuidFieldValue)
@@ -80,7 +80,7 @@ Public Class FrmRemedyInterfaceDetail
 
     Private Sub m_treeFields_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeFields.AfterRowAdded
         ' A new mapping row is tied to this interface record through RfiGuid.
-        e.rowManagerForNewRow.UpdateFieldIfFound(RemedyInterfaceFields.Fields.RfiGuid.ToString, m_guidDetails)
+        e.rowManagerForNewRow.UpdateFieldIfFound(RemedyInterfaceFields.Fields.InterfaceGUID.ToString, m_guidDetails)
     End Sub
 
     Private Sub UpdateFieldRecords()
@@ -124,7 +124,7 @@ Public Class FrmRemedyInterfaceDetail
             ' undeleted, which brings back rows removed by an earlier method switch. Rows with no
             ' field name are left alone.
             For Each row As UltraWinGrid.UltraGridRow In rowList
-                Dim fieldName As String = Utilities.StringManip.ObjectToString(row.Cells(rfSchema.Fn(RemedyInterfaceFields.Fields.RifFieldName, False)).Value)
+                Dim fieldName As String = Utilities.StringManip.ObjectToString(row.Cells(rfSchema.Fn(RemedyInterfaceFields.Fields.Remedy_Field_Name, False)).Value)
                 If fieldName <> "" Then
                     If Not allFields.Contains(fieldName) Then
                         rowsToDelete.Add(row)
@@ -148,7 +148,7 @@ Public Class FrmRemedyInterfaceDetail
 
             ' The field-name dropdown is reloaded with the chosen method call and the pending
             ' deleted names.
-            m_treeFields.PrimaryBand.DropdownNeedsRefresh(rcFields.Fn(RemedyInterfaceFields.Fields.RifFieldName, False), lstModelstate, Nothing)
+            m_treeFields.PrimaryBand.DropdownNeedsRefresh(rcFields.Fn(RemedyInterfaceFields.Fields.Remedy_Field_Name, False), lstModelstate, Nothing)
 
         Catch ex As Exception
             CAIRS.DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
@@ -297,7 +297,7 @@ Public Class FrmRemedyInterfaceDetail
         Dim ds = CType(m_modelState.HashTable("DataSet"), DataSet)
         Dim column = ds.Tables(0).Columns(RemedyInterface.Fields.RemedyPassWord.ToString)
         Dim fieldDisplays As New Displays
-        fieldDisplays(column) = New AccessCodePopupForm(AddressOf SetPassword, ds, actionKey, False, RemedyInterface.Fields.RemedyPassWord.ToString, Unique.CAIRS.Common.StateItems.EncryptedPassword.EncryptedType.System)
+        fieldDisplays(column) = New AccessCodePopupForm(AddressOf SetPassword, ds, actionKey, False, RemedyInterface.Fields.RemedyPassWord.ToString, Unique.CAIRS.Common.StateItems.EncryptedPassword.EncryptedType.Remedy)
 
         amcDetails.TheGrid.Rows(0).Cells(RemedyInterface.Fields.RemedyPassWord.ToString).Appearance.Image = My.Resources.Images.Accounts_16
         ' The password cell can be activated but not typed into; the value comes from the popup

@@ -194,7 +194,7 @@ Public Class FrmResourceManagerMain
     Private Sub ShowSites()
         If m_frmSiteList Is Nothing Then
             ' Sites are linked to the group through their RM_GUID column.
-            Dim actionAssoc As New Unique.CAIRS.Common.Helpers.Action.Site.DirectActionAssociation(Unique.CAIRS.Common.Schema.Site.Fields.RM_GUID)
+            Dim actionAssoc As New Unique.CAIRS.Common.Helpers.Action.Site.DirectActionAssociation(Unique.CAIRS.Common.Schema.Site.Fields.ResourceManagerGUID)
 
 
             m_frmSiteList = New FrmGenericSiteListAssoc(actionAssoc)

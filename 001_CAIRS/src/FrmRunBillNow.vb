@@ -27,14 +27,14 @@ Public Class FrmRunBillNow
     Private Sub btnYes_Click(ByVal sender As System.Object, _
                              ByVal e As System.EventArgs) Handles btnYes.Click
         Dim mState As New ModelState("BillingCycleHistory.INSERT.RunBill")
-        mState.HashTable(ModelState.key.AcctType) = m_accountType
+        mState.HashTable("AccountType") = m_accountType
 
         Try
             ' If the run cannot be started or no row comes back, this dialog stays open and shows
             ' the error.
             TransferControl(mState)
 
-            Dim billHist As DataSet = CType(mState.HashTable(ModelState.key.DataSet), DataSet)
+            Dim billHist As DataSet = CType(mState.HashTable(ModelState.Key_DataSet), DataSet)
             Dim billHistGuid As Guid
             Dim bhTable As New Schema.BillingCycleHistory()
 

@@ -20,7 +20,7 @@ Public Class FrmRunEntireBill
         _resultSet = resultSet
 
         Dim cycleHistory As New BillingCycleHistory
-        lblScheduleDate.Text = resultSet.Tables(cycleHistory.TableName).Columns(cycleHistory.Fn(BillingCycleHistory.Fields.StartDate, False)).Caption
+        lblScheduleDate.Text = resultSet.Tables(cycleHistory.TableName).Columns(cycleHistory.Fn(BillingCycleHistory.Fields.Requested_Start_Time, False)).Caption
 
         ' Captured once, so the default StartDate, the picker's value and its minimum all hold the
         ' same instant.
@@ -31,10 +31,10 @@ Public Class FrmRunEntireBill
         Dim newRow As DataRow = resultSet.Tables(cycleHistory.TableName).NewRow
         With newRow
             .Item(cycleHistory.Fn(BillingCycleHistory.Fields.GUID, False)) = Guid.NewGuid
-            .Item(cycleHistory.Fn(BillingCycleHistory.Fields.AccountTypeKey, False)) = _accountType
+            .Item(cycleHistory.Fn(BillingCycleHistory.Fields.Account_Type, False)) = _accountType
             .Item(cycleHistory.Fn(BillingCycleHistory.Fields.IsFullBill, False)) = CByte(0)
             .Item(cycleHistory.Fn(BillingCycleHistory.Fields.Status, False)) = CByte(0)
-            .Item(cycleHistory.Fn(BillingCycleHistory.Fields.StartDate, False)) = currentDate
+            .Item(cycleHistory.Fn(BillingCycleHistory.Fields.Requested_Start_Time, False)) = currentDate
         End With
         resultSet.Tables(cycleHistory.TableName).Rows.Add(newRow)
 
@@ -50,7 +50,7 @@ Public Class FrmRunEntireBill
     Private Sub btnSchedule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSchedule.Click
         Try
             Dim cycleHistory As New BillingCycleHistory
-            _resultSet.Tables(cycleHistory.TableName).Rows(0).Item(cycleHistory.Fn(BillingCycleHistory.Fields.StartDate, False)) = dtpScheduleDate.Value
+            _resultSet.Tables(cycleHistory.TableName).Rows(0).Item(cycleHistory.Fn(BillingCycleHistory.Fields.Requested_Start_Time, False)) = dtpScheduleDate.Value
             Dim state As New Unique.Utilities.ModelState("BillingCycleHistory.INSERT")
             state.HashTable("DataSet") = _resultSet
             WinController.TransferControl(state)

@@ -84,7 +84,7 @@ Partial Public Class FrmSMAMain
         l_ToolHelper.HideRefreshAction = True
 
         l_ToolHelper.BeginNewGroup()
-        l_ToolHelper.AddButtonTool(CustomKeys.CloseForm, "Close", My.Resources.Delete, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large, False, Nothing, False, True, -1)
+        l_ToolHelper.AddButtonTool(CustomKeys.CloseForm, "Close", My.Resources.Images.Delete, Infragistics.Win.UltraWinToolbars.RibbonToolSize.Large, False, Nothing, False, True, -1)
         l_ToolHelper.FinishNewGroup("Connection", "Connection", False)
 
         l_ToolHelper.BeginNewGroup()

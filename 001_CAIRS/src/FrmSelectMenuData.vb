@@ -86,7 +86,7 @@ Public Class FrmSelectMenuData
     End Property
 
     Protected Sub LoadInitialDataAsync()
-        cntReport.ShowReportList(Me.ReportMenuKey, SystemMetadataCategory.CairsMain, Nothing)
+        cntReport.ShowReportList(Me.ReportMenuKey, SystemMetadataCategory.Menu, Nothing)
 
         LoadPrimaryDataAsync()
     End Sub
@@ -119,7 +119,7 @@ Public Class FrmSelectMenuData
         ClearSearchControl()
         DisposeTreeController()
 
-        m_treeRef = New UniqueGridTreeController(cntReport.grdPickList, New UniqueActionSet(actionKey, Nothing, Nothing, Nothing, Nothing, Me.ListName))
+        m_treeRef = New UniqueGridTreeController(cntReport.grdPickList.UltraGrid, New UniqueActionSet(actionKey, Nothing, Nothing, Nothing, Nothing, Me.ListName))
         m_treeRef.UseSearchOnDemand = True
 
     End Sub
@@ -146,7 +146,7 @@ Public Class FrmSelectMenuData
         If e.Action = Action.OpenReportParameters Then
             Me.SelectedReport = e.Report
 
-            m_lstModelKey = ApplicationData.MetaHelper.BuildGenerateReportModelItemList(e.Report, Me.ReportMenuKey, SystemMetadataCategory.CairsMain)
+            m_lstModelKey = ApplicationData.MetaHelper.BuildGenerateReportModelItemList(e.Report, Me.ReportMenuKey, SystemMetadataCategory.Menu)
             LoadReportAsync()
 
         ElseIf e.Action = Action.ReturnToPrimary Then

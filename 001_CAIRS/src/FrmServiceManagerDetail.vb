@@ -311,7 +311,7 @@ Public Class FrmServiceManagerDetail
         Dim columns As ColumnEnumerator = Me.amcStatus.UGrid.Rows.Band.Columns.GetEnumerator()
         Do While columns.MoveNext()
             Dim column As UltraGridColumn = columns.Current
-            column.ButtonDisplayStyle = CType(2, ButtonDisplayStyle)
+            column.ButtonDisplayStyle = CType(2, Infragistics.Win.UltraWinGrid.ButtonDisplayStyle)
         Loop ' end for columns
 
     End Sub
@@ -321,7 +321,7 @@ Public Class FrmServiceManagerDetail
     ''' </summary>
     Private Sub m_treeRunTime_AfterDataLoaded(sender As Object, e As UniqueGridTreeController.DataLoadedEventArgs) Handles m_treeRunTime.AfterDataLoaded
         If Me.IsDisposed Then Return
-        Dim dateRunColumn As UltraGridColumn = Me.grdPendingRuntime.UltraGrid.Rows.Band.Columns(Common.Schema.ServiceManagerRunTime.Fields.TimeToRun.ToString)
+        Dim dateRunColumn As UltraGridColumn = Me.grdPendingRuntime.UltraGrid.Rows.Band.Columns(Common.Schema.ServiceManagerRunTime.Fields.Desired_Run_Date_and_Time.ToString)
         dateRunColumn.MaskInput = "{date} {time}"
         ' A runtime row with no TimeToRun is shown as "(Run Now)".
         dateRunColumn.NullText = "(Run Now)"
@@ -332,10 +332,10 @@ Public Class FrmServiceManagerDetail
     ''' user never enters the foreign key.
     ''' </summary>
     Private Sub m_treeRunTime_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeRunTime.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.ServiceManagerRunTime.Fields.ServiceManagerConfigurationForeignKey.ToString, Me.m_treeRunTime.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.ServiceManagerRunTime.Fields.ServiceManagerGUID.ToString, Me.m_treeRunTime.PrimarySearchGuid)
     End Sub
     Private Sub m_treeSchedule_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeSchedule.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.ServiceManagerOffTime.Fields.ServiceManagerConfigurationForeignKey.ToString, Me.m_treeSchedule.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Common.Schema.ServiceManagerOffTime.Fields.ServiceGUID.ToString, Me.m_treeSchedule.PrimarySearchGuid)
     End Sub
 
     ''' <summary>
@@ -351,7 +351,7 @@ Public Class FrmServiceManagerDetail
     ''' call.
     ''' </summary>
     Public Sub RunProcessNow()
-        Dim cesServiceName As String = Me.amcDetails.CurrentFieldValue(Common.Schema.ServiceManagerConfiguration.Fields.ServiceName.ToString, True, False, False).ToString()
+        Dim cesServiceName As String = Me.amcDetails.CurrentFieldValue(Common.Schema.ServiceManagerConfiguration.Fields.Service_Action_Name.ToString, True, False, False).ToString()
         Dim oMonitor As New SingleServiceMonitor
         oMonitor.StartAndMonitorCESProcess(cesServiceName)
     End Sub
@@ -367,7 +367,7 @@ Public Class FrmServiceManagerDetail
             If oRange.Cancelled Then Return False
             Dim rowTreeAdd As UniqueRowManager = m_treeRunTime.AddRow()
             ' The picked time goes into TimeToRun. A row left with no time shows as "(Run Now)".
-            rowTreeAdd.UpdateFieldIfFound(Common.Schema.ServiceManagerRunTime.Fields.TimeToRun.ToString(), oRange.DateTimeSelected)
+            rowTreeAdd.UpdateFieldIfFound(Common.Schema.ServiceManagerRunTime.Fields.Desired_Run_Date_and_Time.ToString(), oRange.DateTimeSelected)
             rowTreeAdd.FinalizeAdd(True)
             Return True
         End Using
@@ -432,7 +432,7 @@ Public Class FrmServiceManagerDetail
     ''' </summary>
     Public Sub MonitorProcess()
 
-        Dim cesServiceName As String = Me.amcDetails.CurrentFieldValue(Common.Schema.ServiceManagerConfiguration.Fields.ServiceName.ToString, True, False, False).ToString()
+        Dim cesServiceName As String = Me.amcDetails.CurrentFieldValue(Common.Schema.ServiceManagerConfiguration.Fields.Service_Action_Name.ToString, True, False, False).ToString()
         Dim oMonitor As New SingleServiceMonitor
         oMonitor.MonitorExistingCESProcess(cesServiceName)
 

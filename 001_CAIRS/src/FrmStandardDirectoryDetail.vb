@@ -380,7 +380,7 @@ Public Class FrmStandardDirectoryDetail
                 ' both display keys.
                 .UpdateFieldIfFound(Schema.PhoneBookListing.Fields.StandardDirectoryGUID.ToString, Me.GuidFieldValue)
 
-                Dim directoryNumber = Me.amcDetails.CurrentFieldValue(Schema.StandardDirectory.Fields.StandardDirectoryNumber.ToString, True, False, False)
+                Dim directoryNumber = Me.amcDetails.CurrentFieldValue(Schema.StandardDirectory.Fields.Standard_Directory_Number.ToString, True, False, False)
                 .UpdateFieldIfFound(Schema.PhoneBookListing.Fields.PhoneBookName.ToString, directoryNumber)
 
                 .UpdateFieldIfFound(Schema.PhoneBookListing.Fields.EnsignDisplayKey.ToString, directoryNumber)
@@ -405,7 +405,7 @@ Public Class FrmStandardDirectoryDetail
                 ' Site values are copied only once the connectivity details have initialized.
                 ' Otherwise the listing keeps no site.
                 If Me.FacilitiesConnectivityControl1?.amcDetails?.DataInitialized = True Then
-                    Dim siteID = Me.FacilitiesConnectivityControl1.amcDetails.CurrentFieldValue(Schema.View.Connectivity.Fields.SiteID.ToString, True, False, False)
+                    Dim siteID = Me.FacilitiesConnectivityControl1.amcDetails.CurrentFieldValue(Schema.View.Connectivity.Fields.SiteGUID.ToString, True, False, False)
 
                     .UpdateFieldIfFound(Schema.PhoneBookListing.Fields.SiteID.ToString, siteID)
 
@@ -507,7 +507,7 @@ Public Class FrmStandardDirectoryDetail
         If Me.IsNewRecord Then
             ' A new record shows placeholder text in the number field instead of a number, and
             ' gets no facilities caption.
-            Me.amcDetails.CurrentFieldValue(Schema.StandardDirectory.Fields.StandardDirectoryNumber.ToString, False, False, False) = "(Automatic by Number Plan)"
+            Me.amcDetails.CurrentFieldValue(Schema.StandardDirectory.Fields.Standard_Directory_Number.ToString, False, False, False) = "(Automatic by Number Plan)"
         Else
             UpdateFacilitiesPrimaryCaption()
         End If

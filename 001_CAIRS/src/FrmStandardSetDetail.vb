@@ -12,7 +12,7 @@ Imports Unique.CoreBase.Root.Interfaces
 Imports CAIRS.UICore
 Imports Unique.CAIRS.WPF.Areas.Switch
 Imports Unique.CAIRS.WPF.Areas.PendingChange
-Imports Unique.Framework.GPS
+Imports CAIRS.GPS
 Imports Unique.CAIRS.UI
 
 Imports CAIRS.UIHelper.Account.OrganizationSyncHelper
@@ -170,7 +170,7 @@ Public Class FrmStandardSetDetail
         ' SkipLoadIndicator is a one-shot flag set by a failed save. When it is set this load is
         ' skipped, and the flag is always reset afterwards.
         If FacilitiesConnectivityControl1.SkipLoadIndicator = False Then
-            FacilitiesConnectivityControl1.LoadByRecordGuidAsync(detailRecordGuid, Assignment.Fields.StandardSetDeviceGUID, Guid.Empty, Assignment.Fields.AssignmentGUID)
+            FacilitiesConnectivityControl1.LoadByRecordGuidAsync(detailRecordGuid, Assignment.Fields.StandardSetGUID, Guid.Empty, Assignment.Fields.GUID)
         End If
         FacilitiesConnectivityControl1.SkipLoadIndicator = False
     End Sub
@@ -436,7 +436,7 @@ Public Class FrmStandardSetDetail
             If changes Is Nothing Then
                 Exit Sub
             End If
-            If changes.Result = DeleteDialogResult.Cancel Then
+            If changes.Result = DeleteDialogResult.Aborted Then
                 Exit Sub
             End If
 
@@ -898,7 +898,7 @@ Public Class FrmStandardSetDetail
     End Sub
 
     Friend Sub AddGPSLocation()
-        Unique.Framework.GPS.Location.StartGetLocation(AddressOf GetLocationComplete)
+        GPS.Location.StartGetLocation(AddressOf GetLocationComplete)
 
     End Sub
 
@@ -911,7 +911,7 @@ Public Class FrmStandardSetDetail
             If IsDisposed Then
                 Exit Sub
             End If
-            Dim loc As Unique.Framework.GPS.Location = e.CurrentLocation
+            Dim loc As GPS.Location = e.CurrentLocation
             If loc.IsUnknown Then
                 DisplayMessage.Show("This action requires a compatible GPS receiver.  GPS position is not available from this system.")
                 Exit Sub
@@ -1110,7 +1110,7 @@ Public Class FrmStandardSetDetail
         Dim primaryInfo As New CalledNumberAppearanceInfo()
         primaryInfo.DirectoryNumber = "(Set Device) " & StringManip.ObjectToString(Me(StandardSetDevice.Fields.DeviceName.ToString, True, False)).Trim()
         primaryInfo.BilledAssignmentGUID = BilledAssignmentGUIDInModel
-        primaryInfo.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.SetDevice
+        primaryInfo.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.Standard_Set_Device
         e.LstNumbersToLoad.Add(primaryInfo)
         Dim isPrimary As Boolean = True
         For Each btn In m_setModel.ButtonList
@@ -1122,7 +1122,7 @@ Public Class FrmStandardSetDetail
             cnai.DirectoryNumber = itemDir.DirectoryNumber
             ' A directory without a listing passes Guid.Empty.
             cnai.NumberPlanListingGuid = (itemDir?.ListingDTO?.GUID).GetValueOrDefault()
-            cnai.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.NumberPlanListing
+            cnai.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.Number
             cnai.IsPrimaryListing = isPrimary
             cnai.ButtonNumber = btn.ButtonNumber
             e.LstNumbersToLoad.Add(cnai)
@@ -1211,7 +1211,7 @@ Public Class FrmStandardSetDetail
         Dim frm As New FrmPendingChangeDelete
         Main.PositionToMainForm(frm)
         Dim vm = frm.ShowForDeleteNow(m_setModel.GetSyncDeleteSchedule())
-        If vm.Result = DeleteDialogResult.Cancel Then
+        If vm.Result = DeleteDialogResult.Aborted Then
             Return False
         End If
         vm.UpdateDeleteModel(deleteModelState)

@@ -243,7 +243,7 @@ Public Class FrmStandardSetMain
     ''' </summary>
     Private Sub OpenNewWorkOrder(isTrouble As Boolean)
         Dim modelState As New ModelState("StandardSetDevice.LIST.ListForNewWorkOrder")
-        modelState.HashTable("GUID") = FrmGenericEditMain.m_detailRecordGUID
+        modelState.HashTable("GUID") = MyBase.m_detailRecordGUID
 
         WinController.TransferControl(modelState)
         ' Assumes the controller stored a DataSet under "DataSet" with at least one table.

@@ -46,10 +46,10 @@ Public Class FrmStandardSetMenu
         ' These action keys must match the Case labels in DoAction_ProcessActionGroup, or the
         ' action falls through to the base handler.
         settings.ActionItems.CustomActionGroups.Add(New MenuListHelper.MenuActions.ActionGroup(
-                                                                New UniqueActionSet("CiscoPhone.DELETE.RemoveDeletedCiscoPhone", displayName:="Remove Deleted Cisco Phones...")))
+                                                                New UniqueActionSet("CiscoPhone.DELETE.RemoveDeletedCiscoPhone", p_customCaption:="Remove Deleted Cisco Phones...")))
 
         settings.ActionItems.CustomActionGroups.Add(New MenuListHelper.MenuActions.ActionGroup(
-                                                                New UniqueActionSet("CiscoCtiPhone.DELETE.RemoveDeletedCiscoCtiPhone", displayName:="Remove Deleted Cisco CTI Phones...")))
+                                                                New UniqueActionSet("CiscoCtiPhone.DELETE.RemoveDeletedCiscoCtiPhone", p_customCaption:="Remove Deleted Cisco CTI Phones...")))
 
         Return settings
 
@@ -85,9 +85,9 @@ Public Class FrmStandardSetMenu
 
 
         Dim modelState As New ModelState(actionKey)
-        modelState.HashTable(CustomReport.CustomReportCollection_Impl.ReportKey) = m_lastViewLoaded
-        modelState.HashTable(CustomReport.CustomReportCollection_Impl.ListKey) = Common.ACDIDDevice.List
-        modelState.HashTable(SearchControl1.HK_SearchController_SearchText) = GridSearchControl1.CurrentText()
+        modelState.HashTable(Common.StateItems.CustomReport.ReportKey) = m_lastViewLoaded
+        modelState.HashTable(Common.StateItems.CustomReport.ListKey) = Common.Actions.StandardSetDevice.List
+        modelState.HashTable(Common.StateItems.SearchController.SearchText) = GridSearchControl1.CurrentText()
 
         WinController.TransferControlAsync(modelState, AddressOf RemovePhoneCompleted, "Deleting removed cisco devices.")
 

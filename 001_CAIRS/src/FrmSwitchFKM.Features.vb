@@ -108,36 +108,36 @@ Partial Public Class FrmFeatureKeyMapList
 	''' </summary>
 	Private Sub m_treeReference_AfterRowAdded(sender As Object, e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeReference.AfterRowAdded
 		Select Case e.uniqueBand.PrimaryDataTable.TableName
-			Case Table.FeatureKeyMap.PHYSICAL_NAME
+			Case Unique.CAIRS.Common.Schema.FeatureKeyMap.TblName
 				Dim FKM As System.Data.DataRow = e.rowManagerForNewRow.RelatedDataRow
 				' A new key map is tied to a specific switch when a switch GUID was given.
 				' With Guid.Empty it is tied only to the switch type.
 				If m_SwitchGuid <> System.Guid.Empty Then
-					e.rowManagerForNewRow.UpdateFieldIfFound(Table.FeatureKeyMap.Fields.SwitchGUID.ToString(), m_SwitchGuid)
+					e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.RelatedSwitchGUID.ToString(), m_SwitchGuid)
 				Else
-					e.rowManagerForNewRow.UpdateFieldIfFound(Table.FeatureKeyMap.Fields.SwitchType.ToString(), m_SwitchType)
+					e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.Switch_Type.ToString(), m_SwitchType)
 				End If
 
-			Case View.FeatureKeyMapFeaturesDetailed.PHYSICAL_NAME
+			Case Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.ViewNameShared
 				' A new feature takes its FKMGUID from the parent key map row, so it can only
 				' be added under a parent row.
-				Dim fkmGuid As System.Guid = e.rowManagerForNewRow.ParentRowManager.RelatedDataRow(Table.FeatureKeyMap.Fields.GUID.ToString())
+				Dim fkmGuid As System.Guid = e.rowManagerForNewRow.ParentRowManager.RelatedDataRow(Unique.CAIRS.Common.Schema.FeatureKeyMap.Fields.GUID.ToString())
 
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.FKMGUID.ToString, fkmGuid)
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.IsGroupedFeature.ToString, Table.SwitchFeatureCode.FeatureCategory.Either) 'Don't base this on Switch
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FkmGUID.ToString, fkmGuid)
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Category.ToString, Table.SwitchFeatureCode.FeatureCategory.Either) 'Don't base this on Switch
 				' The code and name fields start with fixed placeholder text rather than empty
 				' values.
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.AddCode.ToString, "Add_Feature_Code")
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.DeleteCode.ToString, "Delete_Feature_Code")
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.FeatureName.ToString, "Feature_Name")
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.ManFeatureName.ToString, "Manfacturer_Feature_Name")
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.SwitchType.ToString, m_SwitchType)
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Add_Feature_Code.ToString, "Add_Feature_Code")
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Delete_Feature_Code.ToString, "Delete_Feature_Code")
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Feature_Name.ToString, "Feature_Name")
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Manufacturer_Feature_Name.ToString, "Manfacturer_Feature_Name")
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Switch_Type.ToString, m_SwitchType)
 
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.Invisible.ToString, False)
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.Required.ToString, False) '>Save this to non-rental for now
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Invisible.ToString, False)
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Required.ToString, False) '>Save this to non-rental for now
 
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.fkmfIsRequiredOrig.ToString, False) '>Save this to non-rental for now
-				e.rowManagerForNewRow.UpdateFieldIfFound(View.FeatureKeyMapFeaturesDetailed.Fields.MaxLength.ToString, CObj(0)) '>Save this to non-rental for now
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.fkmfIsRequiredOrig.ToString, False) '>Save this to non-rental for now
+				e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.MaxLength.ToString, CObj(0)) '>Save this to non-rental for now
 
 			' No other band has a new-row template. The error is stored on the row manager's
 			' LoadDataException and shown to the user.
@@ -152,11 +152,11 @@ Partial Public Class FrmFeatureKeyMapList
 		' Choosing a feature name key copies the matching manufacturer feature name from the
 		' band's dropdown table into ManFeatureName. If no dropdown row matches,
 		' ManFeatureName keeps its old value.
-		If e.UltraGridArgs.Cell.Column.Key = View.FeatureKeyMapFeaturesDetailed.Fields.FeatureNameKEY.ToString Then
+		If e.UltraGridArgs.Cell.Column.Key = Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.FeaureCodeGUID.ToString Then
 			Dim ds As DataSet = e.RowManager.RelatedBand.BandDataSet
-			Dim rows() As DataRow = ds.Tables("DropDown_" & Table.SwitchFeatureCode.Fields.FeatureNameKEY.ToString).Select(Table.SwitchFeatureCode.Fields.FeatureNameKEY.ToString & "='" & e.UltraGridArgs.NewValue.ToString & "'")
+			Dim rows() As DataRow = ds.Tables("DropDown_" & Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.FeatureNameKEY.ToString).Select(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.FeatureNameKEY.ToString & "='" & e.UltraGridArgs.NewValue.ToString & "'")
 			If rows.Length > 0 Then
-				e.RowManager.RelatedDataRow.Item(View.FeatureKeyMapFeaturesDetailed.Fields.ManFeatureName.ToString) = rows(0).Item(Table.SwitchFeatureCode.Fields.FeatureName.ToString)
+				e.RowManager.RelatedDataRow.Item(Unique.CAIRS.Common.Schema.View.FeatureKeyMapFeaturesDetailed.Fields.Manufacturer_Feature_Name.ToString) = rows(0).Item(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.FeatureName.ToString)
 			End If
 		End If
 	End Sub

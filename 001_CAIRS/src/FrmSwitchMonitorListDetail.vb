@@ -50,9 +50,9 @@ Public Class FrmSwitchMonitorListDetail
         Dim schDisplay As New SwitchRefreshDerived
         With GridControl1.UltraGrid.Rows.Band
             ' "g" is the general date and short time pattern.
-            .Columns(schDisplay.Fn(SwitchRefreshDerived.Fields.LastRecordCreated, False)).Format = "g"
-            .Columns(schDisplay.Fn(SwitchRefreshDerived.Fields.CurrentDateTime, False)).Format = "g"
-            .Columns(schDisplay.Fn(SwitchRefreshDerived.Fields.LastSwitchRefresh, False)).Format = "g"
+            .Columns(schDisplay.Fn(SwitchRefreshDerived.Fields.DateFinished, False)).Format = "g"
+            .Columns(schDisplay.Fn(SwitchRefreshDerived.Fields.Local_Update_Time, False)).Format = "g"
+            .Columns(schDisplay.Fn(SwitchRefreshDerived.Fields.Last_Refresh_Time, False)).Format = "g"
 
         End With
         ' The first tick comes 10 seconds after the load; the tick handler then changes the
@@ -136,10 +136,10 @@ Public Class FrmSwitchMonitorListDetail
     Private Sub RefreshSwitchStatus(ByVal modelWorker As ModelState)
         Dim dsIds As DataSet = modelWorker.HashTable("DataSet")
 
-        If Not IsDatasetWithRows(dsIds) Then Exit Sub
+        If Not ADOMod.IsDatasetWithRows(dsIds) Then Exit Sub
 
         Dim schDisplay As New SwitchRefreshDerived
-        Dim dtSwitchDisplay As DataTable = dsIds.Tables(schDisplay.TableName)
+        Dim dtSwitchDisplay As DataTable = dsIds.Tables(SwitchRefreshDerived.TblName)
         Dim srcRows As UltraDataRowsCollection = m_treeController.RootRowsCollection
         ' Last valid index of the grid rows. It is -1 when the grid is empty, so every fetched row
         ' goes to the full search.
@@ -193,9 +193,9 @@ Public Class FrmSwitchMonitorListDetail
     End Sub
 
     Private Sub RefreshSwitchStatus_UpdateGridFont(ByVal schDisplay As SwitchRefreshDerived)
-        Dim lastSwitchRefreshCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.LastSwitchRefresh, False)
-        Dim displayStatusCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.SwitchDisplayStatus, False)
-        Dim lastCreateCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.LastRecordCreated, False)
+        Dim lastSwitchRefreshCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.Last_Refresh_Time, False)
+        Dim displayStatusCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.Status, False)
+        Dim lastCreateCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.DateFinished, False)
         Dim rowEnumerator As RowEnumerator = m_treeController.UltraGridRef.Rows.GetEnumerator
         Dim boldVal As Infragistics.Win.DefaultableBoolean
         While rowEnumerator.MoveNext
@@ -258,13 +258,13 @@ Public Class FrmSwitchMonitorListDetail
         Dim oldGuid As Guid = drOld(GuidCol)
         If newGuid <> oldGuid Then Return False
 
-        Dim triReason As String = schDisplay.Fn(SwitchRefreshDerived.Fields.TriggerReason, False)
+        Dim triReason As String = schDisplay.Fn(SwitchRefreshDerived.Fields.SwitchScript, False)
         If drOld.IsNull(triReason) <> drNew.IsNull(triReason) Then Return False
         If Not drOld.IsNull(triReason) Then
             If drOld(triReason).ToString <> drNew(triReason).ToString Then Return False
         End If
 
-        Dim triggerGid As String = schDisplay.Fn(SwitchRefreshDerived.Fields.TriggerGID, False)
+        Dim triggerGid As String = schDisplay.Fn(SwitchRefreshDerived.Fields.Switch_Instance_Number, False)
         If drOld.IsNull(triggerGid) <> drNew.IsNull(triggerGid) Then Return False
 
         If Not drOld.IsNull(triggerGid) Then
@@ -279,11 +279,11 @@ Public Class FrmSwitchMonitorListDetail
     ''' marks when this form saw the change.
     ''' </summary>
     Private Sub RefreshSwitchStatus_UpdateMatchingRow(ByVal drNew As DataRow, ByVal drOld As DataRow, ByVal schDisplay As SwitchRefreshDerived)
-        Dim statusValCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.StatusVal, False)
-        Dim currentDateTimeCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.CurrentDateTime, False)
-        Dim lastSwitchRefreshCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.LastSwitchRefresh, False)
-        Dim switchDisplayStatusCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.SwitchDisplayStatus, False)
-        Dim lastCreateCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.LastRecordCreated, False)
+        Dim statusValCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.ErrorMessage, False)
+        Dim currentDateTimeCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.Local_Update_Time, False)
+        Dim lastSwitchRefreshCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.Last_Refresh_Time, False)
+        Dim switchDisplayStatusCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.Status, False)
+        Dim lastCreateCol As String = schDisplay.Fn(SwitchRefreshDerived.Fields.DateFinished, False)
         drOld(statusValCol) = drNew(statusValCol)
         drOld(currentDateTimeCol) = drNew(currentDateTimeCol)
         Dim newLastModified As Date? = ConvHelper.DateConvert(drNew(lastCreateCol))

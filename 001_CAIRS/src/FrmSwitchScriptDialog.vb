@@ -500,6 +500,15 @@ Public Class FrmSwitchScriptDialog
 
     End Function
 
+    ''' <summary>As ShowDialog(), with the dialog owned by the given window.</summary>
+    Public Shadows Function ShowDialog(ByVal owner As IWin32Window) As DialogResult
+        Me.Owner = TryCast(owner, Form)
+        Return ShowDialog()
+    End Function
+
+    ''' <summary>The queue the caller's requests belong to (e.g. the switch sync queue of a sync project's scripts).</summary>
+    Public Property DefaultQueueName As String
+
     Private Sub ColumnDisableEdit()
         Dim scriptMainBand As Infragistics.Win.UltraWinGrid.UltraGridBand
         scriptMainBand = Me.ScriptParameters1.ScriptParametersGrid.DisplayLayout.Bands(0)

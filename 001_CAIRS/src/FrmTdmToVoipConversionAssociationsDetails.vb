@@ -188,7 +188,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
 
     Private Function GetGroupNames() As Type
         Dim enumerator As Type
-        If m_ToSwitchType = SwitchType.CISCO_IOS_15 Then
+        If m_ToSwitchType = SwitchType.Unified_Communications_Manager Then
             enumerator = GetType(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.Cisco.GroupNames)
         ElseIf m_ToSwitchType = SwitchType.AS5300 Then
             enumerator = GetType(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.AS5300.GroupNames)
@@ -220,7 +220,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
 
         Dim dv As New DataView(ds.Tables(0))
         ' A distinct ToTable on GROUP_NAME gives one row per group name.
-        Dim eachKeyValueInCol As DataTable = dv.ToTable(True, TDMToVoipAssociationItems.Fields.GROUP_NAME.ToString)
+        Dim eachKeyValueInCol As DataTable = dv.ToTable(True, TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString)
         ' The view still points at the removed table, so filtering keeps working after the DataSet
         ' is emptied.
         ds.Tables.Clear()
@@ -229,7 +229,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
 
             ' The group name sits inside single quotes in the filter expression. A name containing
             ' a quote would make the expression invalid.
-            dv.RowFilter = TDMToVoipAssociationItems.Fields.GROUP_NAME.ToString & "='" & eachTable & "'"
+            dv.RowFilter = TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString & "='" & eachTable & "'"
             ' Each new table is named after its group, which is the name BuildTabs looks up.
             ds.Tables.Add(dv.ToTable(eachTable))
 
@@ -312,7 +312,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
         Dim uigrid As UltraWinGrid.UltraGrid = DirectCast(sender, UltraWinGrid.UltraGrid)
         Dim value As Object = e.Cell.Value
         Select Case e.Cell.Column.ToString
-            Case TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString
+            Case TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString
                 ' Only CISCO_LOOKUP is checked, and only when it is non-empty. Every other update
                 ' resets the cell to white.
                 If Not value.ToString = String.Empty Then
@@ -339,7 +339,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
     Private Sub CellChanged(sender As Object, e As CellEventArgs)
         Dim uiGrid As UltraWinGrid.UltraGrid = DirectCast(sender, UltraWinGrid.UltraGrid)
         Select Case e.Cell.Column.ToString
-            Case TDMToVoipAssociationItems.Fields.VOIP_VALUE.ToString
+            Case TDMToVoipAssociationItems.Fields.Overwrite_Existing.ToString
                 ' Leaving edit mode on the first change commits the VOIP_VALUE to the row at once.
                 uiGrid.PerformAction(UltraGridAction.ExitEditMode)
         End Select
@@ -382,35 +382,35 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
             ' The key columns and group name are hidden but stay in the table and travel in the
             ' saved DTOs.
             .Bands(0).Columns(TDMToVoipAssociationItems.Fields.GUID.ToString).Hidden = True
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.SET_ASSOCIATION_MAIN_GUID.ToString).Hidden = True
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.GROUP_NAME.ToString).Hidden = True
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.PARAMETER_TRANSLATION_TABLE_NAME.ToString).Header.Caption = ForDisplay(TDMToVoipTranslationMain.Fields.NAME.ToString)
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.TDMToVoipAssociationMainGuid.ToString).Hidden = True
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.To_Switch_Field_Group.ToString).Hidden = True
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Translation_Main_Guid.ToString).Header.Caption = ForDisplay(Unique.CAIRS.Common.Schema.TDMToVoipTranslationMain.Fields.Translation_Table_Name.ToString)
 
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.SUBCOMMAND.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.SUBCOMMAND.ToString)
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString)
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString)
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString)
 
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_Command.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.VOIP_Command.ToString)
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_VALUE.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.VOIP_VALUE.ToString)
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Default_Value.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.Default_Value.ToString)
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Overwrite_Existing.ToString).Header.Caption = ForDisplay(TDMToVoipAssociationItems.Fields.Overwrite_Existing.ToString)
 
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.SUBCOMMAND.ToString).Header.VisiblePosition = 1
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString).Header.VisiblePosition = 2
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.PARAMETER_TRANSLATION_TABLE_NAME.ToString).Header.VisiblePosition = 3
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_Command.ToString).Header.VisiblePosition = 4
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_VALUE.ToString).Header.VisiblePosition = 5
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString).Header.VisiblePosition = 1
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString).Header.VisiblePosition = 2
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Translation_Main_Guid.ToString).Header.VisiblePosition = 3
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Default_Value.ToString).Header.VisiblePosition = 4
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Overwrite_Existing.ToString).Header.VisiblePosition = 5
 
             .Bands(0).Override.FixedHeaderIndicator = FixedHeaderIndicator.Button
 
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.SUBCOMMAND.ToString).CellAppearance.BackColor = Drawing.Color.FromArgb(227, 239, 255)
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString).CellAppearance.BackColor = Drawing.Color.FromArgb(227, 239, 255)
 
             ' SUBCOMMAND is read-only; its tinted background marks it as such.
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.SUBCOMMAND.ToString).CellActivation = Activation.Disabled
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString).CellActivation = Activation.AllowEdit
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_Command.ToString).CellActivation = Activation.AllowEdit
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.To_Switch_Field.ToString).CellActivation = Activation.Disabled
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString).CellActivation = Activation.AllowEdit
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Default_Value.ToString).CellActivation = Activation.AllowEdit
 
             ' These column settings override the band-wide RowSelect click action set below.
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString).CellClickAction = CellClickAction.EditAndSelectText
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_Command.ToString).CellClickAction = CellClickAction.EditAndSelectText
-            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.VOIP_VALUE.ToString).CellClickAction = CellClickAction.EditAndSelectText
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString).CellClickAction = CellClickAction.EditAndSelectText
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Default_Value.ToString).CellClickAction = CellClickAction.EditAndSelectText
+            .Bands(0).Columns(TDMToVoipAssociationItems.Fields.Overwrite_Existing.ToString).CellClickAction = CellClickAction.EditAndSelectText
 
             .AutoFitStyle = AutoFitStyle.ResizeAllColumns
             .BorderStyle = UIElementBorderStyle.Solid
@@ -502,17 +502,17 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
         Dim rowListEnumerator As RowEnumerator = UltraGrid1.DisplayLayout.Rows.GetEnumerator
         While rowListEnumerator.MoveNext
             Dim currRow As UltraGridRow = rowListEnumerator.Current
-            AddDropdownListToRow(currRow, tdmValueList, TDMToVoipAssociationItems.Fields.CISCO_LOOKUP.ToString, UltraGrid1)
+            AddDropdownListToRow(currRow, tdmValueList, TDMToVoipAssociationItems.Fields.From_Switch_Field.ToString, UltraGrid1)
             AddTranslationTableDd(currRow)
         End While
     End Sub
 
     Private Sub AddTranslationTableDd(row As UltraGridRow)
-        Dim col As UltraGridColumn = row.Band.Columns(TDMToVoipAssociationItems.Fields.PARAMETER_TRANSLATION_TABLE_NAME.ToString)
+        Dim col As UltraGridColumn = row.Band.Columns(TDMToVoipAssociationItems.Fields.Translation_Main_Guid.ToString)
         ' Each column gets its own clone, so grids do not share one list instance.
         col.ValueList = m_TranslationTableValueList.Clone()
         col.Style = ColumnStyle.DropDown
-        col.ButtonDisplayStyle = ButtonDisplayStyle.Always
+        col.ButtonDisplayStyle = UltraWinGrid.ButtonDisplayStyle.Always
     End Sub
 
     Private Sub AddDropdownListToRow(row As UltraGridRow, valList As ValueList, field As String, ByRef UltraGrid1 As UltraWinGrid.UltraGrid)
@@ -525,12 +525,12 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
         ' value.
         If col.Hidden = False Then AddToDropDownValueListWhenNotPresent(col.ValueList, Convert.ToString(UltraGrid1.Rows(0).Cells(row.Band.Columns.Item(field)).Value))
         col.Style = ColumnStyle.DropDown
-        col.ButtonDisplayStyle = ButtonDisplayStyle.Always
+        col.ButtonDisplayStyle = UltraWinGrid.ButtonDisplayStyle.Always
     End Sub
 
     Private Function CreateTdmDropdownList() As ValueList
         Dim valList As New ValueList
-        For Each field As String In ConfiguredSetDevice.Fields
+        For Each field As String In [Enum].GetNames(GetType(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields))
             AppendToValueList(field, valList)
         Next
 
@@ -538,18 +538,18 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
             AppendToValueList(field, valList)
         Next
 
-        For Each field As String In Assignment.Fields
+        For Each field As String In Unique.Lib.Model.Constant.Assignment.Fields
             AppendToValueList(field, valList)
         Next
 
         For Each field As String In ConfiguredSetButton.Fields
             AppendToValueList(field, valList)
         Next
-        For Each field As String In SetButtonBFTN.Fields
+        For Each field As String In Unique.Lib.Model.Constant.SetButtonBFTN.Fields
             AppendToValueList(field, valList)
         Next
 
-        For Each field As String In BilledAssignment.Fields
+        For Each field As String In Unique.Lib.Model.Constant.BilledAssignment.Fields
             AppendToValueList(field, valList)
         Next
 
@@ -558,7 +558,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
         Next
 
 
-        For Each field As String In EquipmentServiceAssignedItem.Fields
+        For Each field As String In Unique.Lib.Model.Constant.EquipmentServiceAssignedItem.Fields
             AppendToValueList(field, valList)
         Next
 
@@ -570,8 +570,8 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
         WinController.TransferControl(modelState)
 
         For Each row As DataRow In CType(modelState.HashTable("DataSet"), DataSet).Tables(0).Rows
-            Dim displayValue As Object = row(TDMToVoipTranslationMain.Fields.NAME.ToString)
-            Dim databaseValue As Object = row(TDMToVoipTranslationMain.Fields.GUID.ToString)
+            Dim displayValue As Object = row(Unique.CAIRS.Common.Schema.TDMToVoipTranslationMain.Fields.Translation_Table_Name.ToString)
+            Dim databaseValue As Object = row(Unique.CAIRS.Common.Schema.TDMToVoipTranslationMain.Fields.GUID.ToString)
             Dim item As New ValueListItem(databaseValue, displayValue.ToString)
             m_TranslationTableValueList.ValueListItems.Add(item)
         Next

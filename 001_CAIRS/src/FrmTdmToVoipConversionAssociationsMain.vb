@@ -108,16 +108,16 @@ Public Class FrmTdmToVoipConversionAssociationsMain
 
         ' Row 0 of the grid is taken as the open set. The switch GUIDs come from the model's
         ' DataSet, not from the grid.
-        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Name.ToString).Value
+        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
         Dim frm As New FrmAssociationSetSelector(Unique.Utilities.GuidHelper.ObjectToGuid(AssSet))
         Dim returnResult As DialogResult = frm.ShowDialog()
 
         If returnResult = DialogResult.OK Then
 
             Dim selItem As Guid = frm.SelectedItem
-            Dim detailsRec As DataRow = Me.Model.State.HashTable("DataSet").Tables(0).Rows(0)
-            Dim toSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.ToSwitch.ToString))
-            Dim FromSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.FromSwitch.ToString))
+            Dim detailsRec As DataRow = Me.DataSetInModel.Tables(0).Rows(0)
+            Dim toSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.To_SwitchGuid.ToString))
+            Dim FromSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.From_SwitchGuid.ToString))
             Dim ds As DataSet = Me.GetAssociationItemsByGuid(selItem, toSwitchGuid, FromSwitchGuid)
 
             m_AssociationDetails = New FrmTdmToVoipConversionAssociationsDetails("TdmToVoipConversionAssociations.LIST.GetAssociationItemsOrAddDefaultAssociationSetBySwitchGuids", m_deleteFunction, toSwitchGuid, FromSwitchGuid, m_AssociationSpreadsheet)
@@ -141,12 +141,12 @@ Public Class FrmTdmToVoipConversionAssociationsMain
     End Sub
     Private Sub ShowAssociation()
 
-        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Name.ToString).Value
-        Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupItemsKey.ToString).Value
-        Dim detailsRec As DataRow = Me.Model.State.HashTable("DataSet").Tables(0).Rows(0)
-        Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Field.ToString).Value
-        Dim toSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.ToSwitch.ToString))
-        Dim FromSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.FromSwitch.ToString))
+        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
+        Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
+        Dim detailsRec As DataRow = Me.DataSetInModel.Tables(0).Rows(0)
+        Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
+        Dim toSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.To_SwitchGuid.ToString))
+        Dim FromSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.From_SwitchGuid.ToString))
 
         ' The lookup form must exist first because the association form's constructor takes it.
         ' Both forms are cached, so later clicks show the same instances without loading them
@@ -171,9 +171,9 @@ Public Class FrmTdmToVoipConversionAssociationsMain
 
     Private Sub ShowSpreadSheetData()
 
-        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Name.ToString).Value
-        Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupItemsKey.ToString).Value
-        Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Field.ToString).Value
+        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
+        Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
+        Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
         If m_AssociationSpreadsheet Is Nothing Then
             m_AssociationSpreadsheet = New FrmTdmToVoipLookupItemsDetails("TdmToVoipLookupItems.LIST.GetLookupItemsByGuid", m_deleteFunction, LookupItemsValue.ToString, False)
             m_AssociationSpreadsheet.LoadDetails(Unique.Utilities.GuidHelper.ObjectToGuid(Field))
@@ -196,7 +196,7 @@ Public Class FrmTdmToVoipConversionAssociationsMain
         End If
     End Sub
     Friend Overrides Sub Delete()
-        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Name.ToString).Value
+        Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
 
         Dim ms As New Unique.Utilities.ModelState("TdmToVoipConversionAssociations.DELETE.DeleteAssociationSet")
         ' The Name cell's value is passed as the set's GUID.
@@ -243,15 +243,15 @@ Public Class FrmTdmToVoipConversionAssociationsMain
         secOrder.Filter = "*.txt (txt Files)|*.txt"
         Dim result As DialogResult = secOrder.ShowDialog
         If result = Windows.Forms.DialogResult.OK Then
-            Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Name.ToString).Value
+            Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
             Dim toSwitchGuid As Guid
             Dim FromSwitchGuid As Guid
-            Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupItemsKey.ToString).Value
-            Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Field.ToString).Value
-            Dim detailsRec As DataRow = Me.Model.State.HashTable("DataSet").Tables(0).Rows(0)
+            Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
+            Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
+            Dim detailsRec As DataRow = Me.DataSetInModel.Tables(0).Rows(0)
 
-            toSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.ToSwitch.ToString))
-            FromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.FromSwitch.ToString))
+            toSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.To_SwitchGuid.ToString))
+            FromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.From_SwitchGuid.ToString))
             Dim ds As DataSet = Me.GetAssociationItemsByGuid(AssSet, toSwitchGuid, FromSwitchGuid)
 
 
@@ -301,14 +301,14 @@ Public Class FrmTdmToVoipConversionAssociationsMain
         If result = Windows.Forms.DialogResult.OK Then
             ds = BuildDataSetFromSavedJsonFile(secOrder)
 
-            Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Name.ToString).Value
+            Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
             ' Import data is shown under the current set: its key and switch GUIDs come from the
             ' open record, not from the file.
-            Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupItemsKey.ToString).Value
-            Dim detailsRec As DataRow = Me.Model.State.HashTable("DataSet").Tables(0).Rows(0)
-            Dim toSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.ToSwitch.ToString))
-            Dim FromSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.FromSwitch.ToString))
-            Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.Field.ToString).Value
+            Dim LookupItemsValue As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
+            Dim detailsRec As DataRow = Me.DataSetInModel.Tables(0).Rows(0)
+            Dim toSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.To_SwitchGuid.ToString))
+            Dim FromSwitchGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(detailsRec(TDMToVoipAssociationMain.Fields.From_SwitchGuid.ToString))
+            Dim Field As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.LookupMainGuid.ToString).Value
             LoadAssociations(LookupItemsValue, ds, Unique.Utilities.GuidHelper.ObjectToGuid(Field), toSwitchGuid, FromSwitchGuid, AssSet)
         End If
 

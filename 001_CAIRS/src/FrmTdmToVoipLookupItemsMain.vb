@@ -75,7 +75,7 @@ Public Class FrmTdmToVoipLookupItemsMain
     Private Sub ShowSpreadSheetData()
         ' Always takes the item from the first grid row, so the grid must hold at least one row
         ' when Lookup Table is clicked.
-        Dim guidItemName As Object = Me.AMC.TheGrid.Rows(0).Cells(Schema.TDMToVoipAssociationMain.Fields.ItemName.ToString).Value
+        Dim guidItemName As Object = Me.AMC.TheGrid.Rows(0).Cells(Schema.TDMToVoipAssociationMain.Fields.GUID.ToString).Value
         ' The item name is read by column position, so it depends on the grid's column order.
         Dim strItemName As Object = Me.AMC.TheGrid.Rows(0).Cells(1).Value
 

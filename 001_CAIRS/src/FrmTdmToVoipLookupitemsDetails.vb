@@ -126,7 +126,7 @@ Public Class FrmTdmToVoipLookupItemsDetails
         For Each col As DataColumn In ds.Tables(MAPPINGTABLENAME).Columns
             ' Every mapping field is shown as a dropdown. Each one gets its own copy of the
             ' current header list.
-            ColumnIsDropdown(col) = True
+            Properties.ColumnIsDropdown(col) = True
 
             Dim objDs As DataTable = m_DropDownMasterDt.Copy()
             ' The "DropDown_" prefix is what ResetMappingsAndSpreadsheet uses to find and remove

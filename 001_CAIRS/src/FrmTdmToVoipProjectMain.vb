@@ -63,12 +63,12 @@ Public Class FrmTdmToVoipProjectMain : Inherits FrmGenericEditMain
   Private Sub LoadDetailsFormWithNecessaryPropertiesFromMain()
     Dim detailsForm As FrmTdmToVoipProjectDetails = Me.m_frmDetails
     ' Every value comes from the first grid row, so the grid must hold at least one row.
-    detailsForm.ProjectGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.ProjectGuid.ToString).Value)
+    detailsForm.ProjectGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.GUID.ToString).Value)
 
-    detailsForm.ToSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.ToSwitchGuid.ToString).Value)
-    detailsForm.FromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.FromSwitchGUID.ToString).Value)
-    detailsForm.AssociationSetNewGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.NewAssociationSetGUID.ToString).Value)
-    detailsForm.AssociationSetExistingGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.ExistingAssociationSetGuid.ToString).Value)
+    detailsForm.ToSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.To_SwitchGuid.ToString).Value)
+    detailsForm.FromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.From_SwitchGuid.ToString).Value)
+    detailsForm.AssociationSetNewGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_New.ToString).Value)
+    detailsForm.AssociationSetExistingGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.Association_Set_For_Existing.ToString).Value)
   End Sub
 
   Private Sub FindAndRemoveDeletedTdmNumbersFromProject()
@@ -202,8 +202,8 @@ Public Class FrmTdmToVoipProjectMain : Inherits FrmGenericEditMain
     Dim detailForm As FrmTdmToVoipProjectDetails = Me.m_frmDetails
     ' The switch GUIDs are read from the first grid row, as in
     ' LoadDetailsFormWithNecessaryPropertiesFromMain.
-    Dim fromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.FromSwitchGUID.ToString).Value)
-    Dim toSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.ToSwitchGuid.ToString).Value)
+    Dim fromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.From_SwitchGuid.ToString).Value)
+    Dim toSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.To_SwitchGuid.ToString).Value)
     Dim frm As New FrmSearchExisitingSetsForTdmToVoipProjectImport(fromSwitchGuid, toSwitchGuid)
     Dim searchTitleSwitchName = frm.SwitchDto.SwitchName
     frm.GridSearchControl1.BannerLabelText = String.Format("Existing TDM Sets, (Switch: {0})", searchTitleSwitchName)
@@ -244,7 +244,7 @@ Public Class FrmTdmToVoipProjectMain : Inherits FrmGenericEditMain
   Friend Overloads Overrides Function SaveAll(ByVal closeAfterSave As Boolean) As Boolean
 
     If m_frmDetails.amcDetails.HasChanges Then
-      If CType(m_frmDetails.amcDetails, CAIRSmultiControlEditor).Save(m_AmcMainActionKey, True, True) = False Then
+      If CType(m_frmDetails.amcDetails, AddModifyDisplayControl).Save(m_AmcMainActionKey, True, True) = False Then
         Return False
       End If
 

@@ -30,7 +30,7 @@ Public Class FrmTdmToVoipTranslationDetails
 
     Private Sub InitializeGridTable()
         m_gridTable = New DataTable()
-        m_gridTable.Columns.Add(TDMToVoipTranslationItems.Fields.TDMDtpValue.ToString)
+        m_gridTable.Columns.Add(TDMToVoipTranslationItems.Fields.OriginalValue.ToString)
         m_gridTable.Columns.Add(TDMToVoipTranslationItems.Fields.TranslatedValue.ToString)
     End Sub
 
@@ -117,8 +117,8 @@ Public Class FrmTdmToVoipTranslationDetails
 
         For Each row As DataRow In m_gridTable.Rows
             Dim treeRowManager = m_tree.AddRow()
-            treeRowManager.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.TDMToVoipTranslation.ToString, m_detailRecordValue)
-            treeRowManager.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.TDMDtpValue.ToString, row.Item(TDMToVoipTranslationItems.Fields.TDMDtpValue.ToString))
+            treeRowManager.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.TDMToVoipTranslationMainGuid.ToString, m_detailRecordValue)
+            treeRowManager.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.OriginalValue.ToString, row.Item(TDMToVoipTranslationItems.Fields.OriginalValue.ToString))
             treeRowManager.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.TranslatedValue.ToString, row.Item(TDMToVoipTranslationItems.Fields.TranslatedValue.ToString))
             treeRowManager.FinalizeAdd(True)
         Next
@@ -175,7 +175,7 @@ Public Class FrmTdmToVoipTranslationDetails
     End Sub
 
     Private Sub m_treeExchangeRate_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_tree.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.TDMToVoipTranslation.ToString, GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(TDMToVoipTranslationItems.Fields.TDMToVoipTranslationMainGuid.ToString, GuidFieldValue)
     End Sub
 
     Public Overrides Function SaveDetails(Optional ByVal manageErrorsInternally As Boolean = True, Optional ByVal validateData As Boolean = True) As Boolean

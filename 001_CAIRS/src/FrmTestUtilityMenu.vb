@@ -121,7 +121,7 @@ Public Class FrmTestUtilityMenu
   Private Sub btnQueryTest_Click(sender As Object, e As EventArgs) Handles btnQueryTest.Click
     Dim tx As New HtmlBox()
     tx.ShowMenuBar = True
-    tx.InnerHtml = "Running tests..."
+    tx.HtmlText = "Running tests..."
     tx.Text = "Query Test Report"
     tx.Width = 500
     tx.Height = 400
@@ -130,7 +130,7 @@ Public Class FrmTestUtilityMenu
     Dim state As New ModelState("TestingFramework.SELECT")
     ' The final result replaces the progress text and maximizes the window.
     WinController.TransferControlAsync(state, Sub(s As Object, returnModel As ModelState)
-                                                tx.InnerHtml = returnModel.GetValueFromHash(Of String)("ReturnValue")
+                                                tx.HtmlText = returnModel.GetValueFromHash(Of String)("ReturnValue")
                                                 tx.WindowState = FormWindowState.Maximized
                                               End Sub)
 
@@ -148,7 +148,7 @@ Public Class FrmTestUtilityMenu
                                                 If frmHtmlBox Is Nothing OrElse frmHtmlBox.IsDisposed Then
                                                   'do nothing
                                                 Else
-                                                  frmHtmlBox.InnerHtml = e.HtmlProgressReport
+                                                  frmHtmlBox.HtmlText = e.HtmlProgressReport
                                                   DoCheckProgress(frmHtmlBox)
                                                 End If
                                               End Sub)

@@ -347,8 +347,8 @@ Public Class FrmTollTicketDockedDetail
         activeCell = sourceGrid.ActiveCell
         If activeCell IsNot Nothing Then
             Select Case activeCell.Column.Key
-                Case CType(TollTicketDetail.Fields.ANINumber, TollTicketDetail.Fields).ToString, _
-                     CType(TollTicketDetail.Fields.NumberOrCodeDialed, TollTicketDetail.Fields).ToString
+                Case CType(TollTicketDetail.Fields.From_Number, TollTicketDetail.Fields).ToString, _
+                     CType(TollTicketDetail.Fields.Called_Number, TollTicketDetail.Fields).ToString
                     CancelKeyPressForNonNumericKey(sender:=sourceGrid, e:=e)
             End Select
         End If
@@ -745,8 +745,8 @@ Public Class FrmTollTicketDockedDetail
             ConferenceDetail.ReminderDateTime = dtmNow
         End If
 
-        SetDateTimeMaskInputForColumn(amcConferenceDetail.UGrid.Rows.Band.Columns(ConferenceCallTicketDetail.Fields.ScheduledDateTime.ToString))
-        SetDateTimeMaskInputForColumn(amcConferenceDetail.UGrid.Rows.Band.Columns(ConferenceCallTicketDetail.Fields.ActualCallDateTime.ToString))
+        SetDateTimeMaskInputForColumn(amcConferenceDetail.UGrid.Rows.Band.Columns(ConferenceCallTicketDetail.Fields.Scheduled_Date_Time.ToString))
+        SetDateTimeMaskInputForColumn(amcConferenceDetail.UGrid.Rows.Band.Columns(ConferenceCallTicketDetail.Fields.Connection_To_Requestor_Made_TimeStamp.ToString))
 
         ' The trees are recreated on every call. Assigning the WithEvents fields moves all
         ' handlers to the new controllers and drops the old ones.
@@ -813,7 +813,7 @@ Public Class FrmTollTicketDockedDetail
             StDescription = GetControlNumberFieldFromMainModel(TCOMain.Fields.Description.ToString)
             ' The assignment GUID comes from the header ModelState key fields, not from the
             ' header's display data.
-            guidCNAGuid = GuidHelper.ObjectToGuid(amcTollTicketHeader.ModelState.HashTable(ControlNumbersAssigned.Fields.GUID.ToString))
+            guidCNAGuid = GuidHelper.ObjectToGuid(amcTollTicketHeader.ModelState.HashTable(Common.Schema.ControlNumbersAssigned.Fields.GUID.ToString))
 
             ctlTTControlNumber.LoadControlNumber(StInternalNumber, StDescription, guidCNAGuid)
         End If

@@ -54,18 +54,18 @@ Public Class FrmUM8700MailboxDetail
     ''' </summary>
     Private Sub ShowResetStatusIndicator()
         Dim modelState = Me.amcMain.ModelState
-        Dim dtoReset = TryCast(modelState.HashTable(CAIRSEntity.UM8700PasswordReset), UM8700PasswordReset.DTOBasic)
+        Dim dtoReset = TryCast(modelState.HashTable(Unique.CAIRS.Common.Actions.UM8700PasswordReset.ClassName), Unique.DTO.Table.UM8700PasswordReset.DTOBasic)
         If dtoReset Is Nothing Then
             Return
         End If
 
-        If dtoReset.PasswordResetLastStatus = MailboxPasswordResetStatus.ResetPending Then
+        If dtoReset.PasswordResetLastStatus = Unique.DTO.Table.UM8700PasswordReset.PasswordResetLastStatus.Pending Then
             ' Example: a pending request made at 9:05 shows its short date and "9:05 AM" style
             ' short time in the message.
             Me.UpdateStatusPanelText("ResetStatus", $"(Password reset pending.  A confirmation will be emailed to the subscriber when the reset is complete.  Request sent on {dtoReset.RequestDateandTime.ToShortDateString} at {dtoReset.RequestDateandTime.ToShortTimeString})")
-        ElseIf dtoReset.PasswordResetLastStatus = MailboxPasswordResetStatus.ResetInProgress Then
+        ElseIf dtoReset.PasswordResetLastStatus = Unique.DTO.Table.UM8700PasswordReset.PasswordResetLastStatus.Resetting Then
             Me.UpdateStatusPanelText("ResetStatus", "(Password reset in progress)")
-        ElseIf dtoReset.PasswordResetLastStatus = MailboxPasswordResetStatus.ResetFailed Then
+        ElseIf dtoReset.PasswordResetLastStatus = Unique.DTO.Table.UM8700PasswordReset.PasswordResetLastStatus.Failed Then
             Me.UpdateStatusPanelText("ResetStatus", $"(Failed to reset the mailbox password.  Additional details: {dtoReset.AdditionalStatusInformation})")
         ElseIf dtoReset.ResetDateandTime.HasValue Then
             Dim dt As Date = dtoReset.ResetDateandTime.Value
@@ -85,8 +85,8 @@ Public Class FrmUM8700MailboxDetail
             End If
         End If
 
-        Dim ms As New Unique.Utilities.ModelState(CAIRSInterface.UM8700MailboxSubscriber_SELECT)
-        ms.HashTable(CAIRSKey.GUID) = MyBase.GuidFieldValue
+        Dim ms As New Unique.Utilities.ModelState(Unique.CAIRS.Common.Actions.UM8700MailboxSubscriber.Select)
+        ms.HashTable(Unique.CAIRS.Common.StateItems.GUID) = MyBase.GuidFieldValue
 
         WinController.TransferControlAsync(ms, AddressOf LoadSubscriberAsyncComplete)
     End Sub
@@ -101,7 +101,7 @@ Public Class FrmUM8700MailboxDetail
         If Me.amcSubscriber.IsNewRecord Then
             ' A new subscriber row gets the parent mailbox GUID so that it is linked to this
             ' mailbox when saved.
-            Me.amcSubscriber.CurrentFieldValue(UM8700MailboxSubscriber.Fields.UM8700MailboxGUID.ToString, False, True, False) = MyBase.GuidFieldValue
+            Me.amcSubscriber.CurrentFieldValue(Unique.CAIRS.Common.Schema.UM8700MailboxSubscriber.Fields.UM8700MailboxGUID.ToString, False, True, False) = MyBase.GuidFieldValue
         End If
 
         SetNotSubscriberTypeMessage()
@@ -131,7 +131,7 @@ Public Class FrmUM8700MailboxDetail
         If Not mt.HasValue Then
             Return False
         End If
-        If mt.Value <> Unique.DTO.Table.UM8700Mailbox.MailboxType.Subscriber Then
+        If mt.Value <> Unique.DTO.Table.UM8700Mailbox.MailboxType._A___Subscriber Then
             Return False
         End If
         Return True
@@ -152,7 +152,7 @@ Public Class FrmUM8700MailboxDetail
             Return True
         End If
 
-        Return Me.amcSubscriber.Save(CAIRSInterface.UM8700MailboxSubscriber_UPDATE, True, True)
+        Return Me.amcSubscriber.Save(Unique.CAIRS.Common.Actions.UM8700MailboxSubscriber.Update, True, True)
     End Function
 #End Region
 
@@ -164,8 +164,8 @@ Public Class FrmUM8700MailboxDetail
             End If
         End If
 
-        Dim ms As New Unique.Utilities.ModelState(CAIRSInterface.UM8700MailboxCallProcessor_SELECT)
-        ms.HashTable(CAIRSKey.GUID) = MyBase.GuidFieldValue
+        Dim ms As New Unique.Utilities.ModelState(Unique.CAIRS.Common.Actions.UM8700MailboxCallProcessor.Select)
+        ms.HashTable(Unique.CAIRS.Common.StateItems.GUID) = MyBase.GuidFieldValue
 
         WinController.TransferControlAsync(ms, AddressOf LoadCallProcessorAsyncComplete)
     End Sub
@@ -174,7 +174,7 @@ Public Class FrmUM8700MailboxDetail
         Me.amcCallProcessor.Initialize(e, 0, Nothing)
 
         If Me.amcCallProcessor.IsNewRecord Then
-            Me.amcCallProcessor.CurrentFieldValue(UM8700MailboxCallProcessor.Fields.UM8700MailboxGUID.ToString, False, True, False) = MyBase.GuidFieldValue
+            Me.amcCallProcessor.CurrentFieldValue(Unique.CAIRS.Common.Schema.UM8700MailboxCallProcessor.Fields.UM8700MailboxGUID.ToString, False, True, False) = MyBase.GuidFieldValue
         End If
 
         SetNotCallProcessorTypeMessage()
@@ -198,7 +198,7 @@ Public Class FrmUM8700MailboxDetail
         If Not mt.HasValue Then
             Return False
         End If
-        If mt.Value <> Unique.DTO.Table.UM8700Mailbox.MailboxType.CallProcessor Then
+        If mt.Value <> Unique.DTO.Table.UM8700Mailbox.MailboxType._3___Call_Processor Then
             Return False
         End If
         Return True
@@ -216,7 +216,7 @@ Public Class FrmUM8700MailboxDetail
             Return True
         End If
 
-        Return Me.amcCallProcessor.Save(CAIRSInterface.UM8700MailboxCallProcessor_UPDATE, True, True)
+        Return Me.amcCallProcessor.Save(Unique.CAIRS.Common.Actions.UM8700MailboxCallProcessor.Update, True, True)
     End Function
 #End Region
 
@@ -228,8 +228,8 @@ Public Class FrmUM8700MailboxDetail
             End If
         End If
 
-        Dim ms As New Unique.Utilities.ModelState(CAIRSInterface.UM8700MailboxDistributionList_SELECT)
-        ms.HashTable(CAIRSKey.GUID) = MyBase.GuidFieldValue
+        Dim ms As New Unique.Utilities.ModelState(Unique.CAIRS.Common.Actions.UM8700MailboxDistributionList.Select)
+        ms.HashTable(Unique.CAIRS.Common.StateItems.GUID) = MyBase.GuidFieldValue
 
         WinController.TransferControlAsync(ms, AddressOf LoadDistributionListAsyncComplete)
     End Sub
@@ -238,7 +238,7 @@ Public Class FrmUM8700MailboxDetail
         Me.amcDistributionList.Initialize(e, 0, Nothing)
 
         If Me.amcDistributionList.IsNewRecord Then
-            Me.amcDistributionList.CurrentFieldValue(UM8700MailboxDistributionList.Fields.UM8700MailboxGUID.ToString, False, True, False) = MyBase.GuidFieldValue
+            Me.amcDistributionList.CurrentFieldValue(Unique.CAIRS.Common.Schema.UM8700MailboxDistributionList.Fields.UM8700MailboxGUID.ToString, False, True, False) = MyBase.GuidFieldValue
         End If
 
         SetNotDistributionListTypeMessage()
@@ -261,7 +261,7 @@ Public Class FrmUM8700MailboxDetail
         If Not mt.HasValue Then
             Return False
         End If
-        If mt.Value <> Unique.DTO.Table.UM8700Mailbox.MailboxType.DistributionList Then
+        If mt.Value <> Unique.DTO.Table.UM8700Mailbox.MailboxType._D___Distribution_List Then
             Return False
         End If
         Return True
@@ -279,7 +279,7 @@ Public Class FrmUM8700MailboxDetail
             Return True
         End If
 
-        Return Me.amcDistributionList.Save(CAIRSInterface.UM8700MailboxDistributionList_UPDATE, True, True)
+        Return Me.amcDistributionList.Save(Unique.CAIRS.Common.Actions.UM8700MailboxDistributionList.Update, True, True)
     End Function
 #End Region
 
@@ -288,7 +288,7 @@ Public Class FrmUM8700MailboxDetail
             ' Reads the type field and converts it to a byte, then to the enum. A missing or
             ' non-byte value, or any exception, gives Nothing. In that case all three Is...Mailbox
             ' checks return False.
-            Dim ov = Me.amcMain.CurrentFieldValue(Unique.CAIRS.Common.Schema.UM8700Mailbox.Fields.UM8700MailboxTypeGUID.ToString, True, False, False)
+            Dim ov = Me.amcMain.CurrentFieldValue(Unique.CAIRS.Common.Schema.UM8700Mailbox.Fields.Mailbox_Type.ToString, True, False, False)
             Dim iv = Unique.Utilities.ConvHelper.TryByte(ov)
             If Not iv.HasValue Then
                 Return Nothing
@@ -305,7 +305,7 @@ Public Class FrmUM8700MailboxDetail
     Private Sub amcMain_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcMain.GridAfterCellUpdate
         ' Only an edit to the type column re-checks the three panels. Other cell edits leave their
         ' messages alone.
-        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.UM8700Mailbox.Fields.UM8700MailboxTypeGUID.ToString Then
+        If e.Cell.Column.Key = Unique.CAIRS.Common.Schema.UM8700Mailbox.Fields.Mailbox_Type.ToString Then
             SetNotSubscriberTypeMessage()
             SetNotDistributionListTypeMessage()
             SetNotCallProcessorTypeMessage()
@@ -372,10 +372,10 @@ Public Class FrmUM8700MailboxDetail
             Return
         End If
 
-        Dim ms As New Unique.Utilities.ModelState(CAIRSInterface.UM8700PasswordReset_INSERT)
-        ms.HashTable(CAIRSKey.GUID) = MyBase.GuidFieldValue
+        Dim ms As New Unique.Utilities.ModelState(Unique.CAIRS.Common.Actions.UM8700PasswordReset.Insert)
+        ms.HashTable(Unique.CAIRS.Common.StateItems.GUID) = MyBase.GuidFieldValue
         ' The request carries the encrypted result from the dialog (EncResult).
-        ms.HashTable(CAIRSKey.Password) = result.EncResult
+        ms.HashTable(Unique.CAIRS.Common.StateItems.Password) = result.EncResult
 
         WinController.TransferControlAsync(ms, AddressOf ResetMailboxPasswordComplete)
     End Sub
@@ -392,9 +392,9 @@ Public Class FrmUM8700MailboxDetail
             Return
         End If
 
-        Dim dto = TryCast(e.HashTable(CAIRSEntity.UM8700PasswordReset), UM8700PasswordReset.DTOBasic)
+        Dim dto = TryCast(e.HashTable(Unique.CAIRS.Common.Actions.UM8700PasswordReset.ClassName), Unique.DTO.Table.UM8700PasswordReset.DTOBasic)
         Dim modelState = Me.amcMain.ModelState
-        modelState.HashTable(CAIRSEntity.UM8700PasswordReset) = dto
+        modelState.HashTable(Unique.CAIRS.Common.Actions.UM8700PasswordReset.ClassName) = dto
 
         ShowResetStatusIndicator()
     End Sub

@@ -79,7 +79,7 @@ Public Class FrmUM8700MailboxMain
     End Sub
 
     Private Function GetSwitchGuid() As Guid
-        Return Unique.Utilities.GuidHelper.ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(Schema.UM8700Mailbox.Fields.Um8700Guid.ToString))
+        Return Unique.Utilities.GuidHelper.ObjectToGuid(m_frmDetails.amcDetails.CurrentFieldValue(Schema.UM8700Mailbox.Fields.SwitchGUID.ToString))
     End Function
 
     Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails

@@ -163,12 +163,12 @@ Public Class FrmUceMonitorListMain
             While rows.MoveNext
                 Dim er As UltraGridRow = rows.Current
 
-                Dim cHandled As UltraGridCell = er.Cells(e_.Fn(Common.Schema.UCEEvent.Fields.Handled, False))
+                Dim cHandled As UltraGridCell = er.Cells(e_.Fn(Common.Schema.UCEEvent.Fields.Acknowledged, False))
 
                 ' Rows already handled are skipped, so their existing UserId is kept.
                 If ConvHelper.TryBoolean(cHandled.Value, False) = True Then Continue While
 
-                Dim cUserId As UltraGridCell = er.Cells(e_.Fn(Common.Schema.UCEEvent.Fields.UserId, False))
+                Dim cUserId As UltraGridCell = er.Cells(e_.Fn(Common.Schema.UCEEvent.Fields.Acknowledged_By, False))
 
                 ' Marks the error as handled and records the current user against it.
                 cHandled.Value = True
@@ -179,7 +179,7 @@ Public Class FrmUceMonitorListMain
         ' Finally, clear the UCE state:
         Dim us As New Common.Schema.UCEState
         ' State is reset to 0 whether or not any error rows were found.
-        parentRow.Cells(us.Fn(Common.Schema.UCEState.Fields.State, False)).Value = CByte(0)
+        parentRow.Cells(us.Fn(Common.Schema.UCEState.Fields.Current_Status, False)).Value = CByte(0)
 
         ' Update the display, so that the red error icon goes away for the parent row:
         ultraGrid.UpdateData()

@@ -75,7 +75,7 @@ Public Class FrmUnofficialBillSummaryByNumberMenu
 		If viewGroupName = mc_BillingPeriod Then
 			' Three column names joined by commas: billing year, then month, then cycle name.
 			' Together they group rows into one billing period.
-			Return m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryByNumber.Fields.BillingYear) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryByNumber.Fields.BillingMonth) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryByNumber.Fields.BillingCycleName)
+			Return m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryByNumber.Fields.Fiscal_Year) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryByNumber.Fields.Bill_Sequence) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryByNumber.Fields.BillingCycleName)
 
 		Else
 			Return MyBase.ViewGroupRelatedColumn(viewGroupName)

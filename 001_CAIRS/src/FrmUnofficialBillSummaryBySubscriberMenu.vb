@@ -75,7 +75,7 @@ Public Class FrmUnofficialBillSummaryBySubscriberMenu
 		If viewGroupName = mc_BillingPeriod Then
 			' Three column names joined by commas: billing year, then month, then cycle name.
 			' Together they group rows into one billing period.
-			Return m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.BillingYear) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.BillingMonth) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.BillingCycleName)
+			Return m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.Fiscal_Year) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.Bill_Sequence) & "," & m_actions.DisplayList.SchemaRef.Fn(SchemaView.UnofficialBillSummaryBySubscriber.Fields.BillingCycleName)
 
 		Else
 			Return MyBase.ViewGroupRelatedColumn(viewGroupName)

@@ -97,14 +97,14 @@ Partial Public Class FrmUserCertificateMain
     End Sub
 
     Private Sub AddUnfinishedFeatureRow(ByVal sender As Object, ByVal e As CAIRS.ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs)
-        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.UserBetaFeature.Fields.UserCertificateGuid.ToString, Me.GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.UserBetaFeature.Fields.UserGUID.ToString, Me.GuidFieldValue)
     End Sub
 
     Private Sub ShowUserActivity()
         Try
             Dim userGuid As Guid
             ' An unsaved record has no GUID yet, so Guid.Empty shows nothing.
-            userGuid = GuidHelper.ObjectToGuid(Me.RecordId)
+            userGuid = GuidHelper.ObjectToGuid(Me.DetailRecordGUID)
             If userGuid <> Guid.Empty Then
                 Dim form As New FrmSecurityLogList
                 ' The form is disposed only when ShowForm reports False. Otherwise it stays alive

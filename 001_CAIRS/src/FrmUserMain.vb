@@ -15,4 +15,17 @@ Public Class FrmUserMain
         MyBase.New(p_callBack, Common.Actions.Users.InsertBegin, Common.Actions.Users.Insert, Common.Actions.Users.[Select], Common.Actions.Users.Update, deleteFunction, New ControlUtilities.UltraToolbar.ToolHelper("User", displayOption))
     End Sub
 
+    ''' <summary>
+    ''' Shows a new user filled from a directory (Active Directory) entry: user name, first and last
+    ''' name and e-mail address. False when the new form could not be shown.
+    ''' </summary>
+    Public Overloads Function ShowAddNewForm(ByVal userName As String, ByVal firstName As String, ByVal lastName As String, ByVal emailAddress As String) As Boolean
+        If Not MyBase.ShowAddNewForm() Then Return False
+        m_frmDetails(Common.Schema.User.Fields.User_Name.ToString, True, False) = userName
+        m_frmDetails(Common.Schema.User.Fields.First_Name.ToString, True, False) = firstName
+        m_frmDetails(Common.Schema.User.Fields.Last_Name.ToString, True, False) = lastName
+        m_frmDetails(Common.Schema.User.Fields.Email_Address.ToString, True, False) = emailAddress
+        Return True
+    End Function
+
 End Class

@@ -179,7 +179,7 @@ Public Class FrmVendorInvoiceMain
             End If
 
             ' A failed date conversion also ends in the Catch below.
-            Dim dateInputDate As Date = CDate(Me(SC.VendorInvoice.Fields.InvoiceDate.ToString))
+            Dim dateInputDate As Date = CDate(Me(SC.VendorInvoice.Fields.Invoice_Date.ToString))
             BillingRunCreationHelper.ShowBillInvoice(Me.GuidFieldValue, dateInputDate, AddressOf CreateBillingRunComplete)
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex)

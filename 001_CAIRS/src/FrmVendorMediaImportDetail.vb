@@ -132,7 +132,7 @@ Public Class FrmVendorMediaImportDetail
 
         ' The template list is filtered by the group field of the detail record. An empty value
         ' loads with Guid.Empty.
-        Dim masterGuid As Guid = GuidHelper.ObjectToGuid(Me.Item(Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaImportProjectFileGroupGUID), True))
+        Dim masterGuid As Guid = GuidHelper.ObjectToGuid(Me.CurrentFieldValue(Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorGUID), True))
         If Not Me.m_treeTemplates.LoadData(masterGuid) Then
             Me.m_treeTemplates.Dispose()
             Me.m_treeTemplates = Nothing
@@ -290,7 +290,7 @@ Public Class FrmVendorMediaImportDetail
             End If
 
             If doDropAfterTest Then
-                helper.MoveRowsWithinTree(AddressOf Me.DoDropFiles_UpdateExistingFile, AddressOf Me.DoDropFiles_AfterMoveFile, Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportProjectFileGroupGUID))
+                helper.MoveRowsWithinTree(AddressOf Me.DoDropFiles_UpdateExistingFile, AddressOf Me.DoDropFiles_AfterMoveFile, Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportProjectFileGroupGUID), False)
             Else
 
                 Me.m_dropIndicator = helper.UpdateDropLocationIndicator(Me.m_dropIndicator, True, True)
@@ -669,7 +669,7 @@ Public Class FrmVendorMediaImportDetail
             If CByte(vmiProjectFile_FileData.Tables(0).Rows(0).Item(fn_Status)) = 0 Then
 
                 ' Update File Status to IN PROCESS.
-                Me.SetFileStatus(file, Schema.VendorMediaImportProjectFile.Status.InProcess, vmiProjectFile_FileData)
+                Me.SetFileStatus(file, Unique.DTO.Table.VendorMediaImportProjectFile.Status.Uploading, vmiProjectFile_FileData)
 
                 myProgress.FileName = file.FileName
                 ' CurrentFile only counts files that are actually uploaded, so when files are
@@ -680,7 +680,7 @@ Public Class FrmVendorMediaImportDetail
                 Dim rowCount As Integer = Me.ImportFiles_DoImport_UploadRawDataRows(file, myProgress)
 
                 ' Update File Status to UPLOADED.
-                Me.SetFileStatus(file, Schema.VendorMediaImportProjectFile.Status.Uploaded, vmiProjectFile_FileData, rowCount)
+                Me.SetFileStatus(file, Unique.DTO.Table.VendorMediaImportProjectFile.Status.Ready_To_Import, vmiProjectFile_FileData, rowCount)
 
                 'Check if it is cancelled.
                 If Me.bgProcess.CancellationPending Then
@@ -726,7 +726,7 @@ Public Class FrmVendorMediaImportDetail
         Return CType(ms.HashTable("DataSet"), DataSet)
     End Function
 
-    Private Sub SetFileStatus(ByVal File As VendorMediaHelper.ImportFileInfo, ByVal FileStatus As Schema.VendorMediaImportProjectFile.Status, _
+    Private Sub SetFileStatus(ByVal File As VendorMediaHelper.ImportFileInfo, ByVal FileStatus As Unique.DTO.Table.VendorMediaImportProjectFile.Status, _
     ByVal dSet As DataSet, Optional ByVal rowCount As Integer = 0)
         Dim ms As New Unique.Utilities.ModelState("VendorMediaImportProjectFile.UPDATE")
         Dim schVmiFile As New Schema.VendorMediaImportProjectFile
@@ -1126,12 +1126,12 @@ Public Class FrmVendorMediaImportDetail
 
         Try
             Me.m_frmTemplate = New FrmVendorMediaTemplateMain(Nothing, Nothing, Nothing)
-            Dim tGuid As Guid = GuidHelper.ObjectToGuid(Me.Item(Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaImportProjectFileGroupGUID), True))
+            Dim tGuid As Guid = GuidHelper.ObjectToGuid(Me.CurrentFieldValue(Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorGUID), True))
             Dim preGuidFn As String = String.Empty
             ' The group field is only passed for pre-filling when the detail record has a group
             ' value.
             If tGuid <> Guid.Empty Then
-                preGuidFn = Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaImportProjectFileGroupGUID)
+                preGuidFn = Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorGUID)
             End If
             ' If the form was not shown, it is disposed. If it was shown, it stays referenced
             ' until FormClosed clears it.
@@ -1272,7 +1272,7 @@ Public Class FrmVendorMediaImportDetail
             e.rowManagerForNewRow.UpdateFieldIfFound(fnFileGroupGUID, groupGUID)
 
             Dim fnFileStatus As String = Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportFileStatus)
-            e.rowManagerForNewRow.UpdateFieldIfFound(fnFileStatus, Schema.VendorMediaImportProjectFile.Status.Importing)
+            e.rowManagerForNewRow.UpdateFieldIfFound(fnFileStatus, Unique.DTO.Table.VendorMediaImportProjectFile.Status.Importing)
         End If
     End Sub
 
@@ -1291,7 +1291,7 @@ Public Class FrmVendorMediaImportDetail
 
     Private Sub amcSubFormDerived_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcSubFormDerived.GridAfterCellUpdate
         ' Changing the group field in the detail card reloads the template list for that group.
-        If e.Cell.Column.Key = Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorMediaImportProjectFileGroupGUID) Then
+        If e.Cell.Column.Key = Me.SchTemplate.Fn(Schema.VendorMediaImportTemplate.Fields.VendorGUID) Then
             Me.LoadDetails_AfterLoad_Templates()
         End If
     End Sub

@@ -80,16 +80,16 @@ Partial Public Class FrmVendorMediaImportMain
             .AddStateButtonTool(CustomKeys.ViewDetails, "General", My.Resources.Images.MediaImport_32)
             .AddStateButtonTool(CustomKeys.ViewImportedActiveCalls, "Imported Active Calls", My.Resources.Images.Active_Call_32)
             .AddStateButtonTool(CustomKeys.ViewImportedCharges, "Imported Charges", My.Resources.Images.E_S_Combined_32)
-            .FinishNewGroup("Show")
+            .FinishNewGroup("Show", "Show")
             .BeginNewGroup()
             .AddButtonTool(CustomKeys.ActionImportFiles, "Import Now", My.Resources.Images.Sync_from_File_32)
             .AddButtonTool(CustomKeys.ActionRetryFailedImports, "Retry Failed Import", My.Resources.Images.Sync_Redo_32)
             .AddButtonTool(CustomKeys.ActionRollBack, "Rollback Imports", My.Resources.Images.Accounts_Delete_32)
             .AddButtonTool(CustomKeys.ActionAddFiles, "Add Files", My.Resources.Images.Sync_ImportExternalData_32)
-            .FinishNewGroup("Project Action")
+            .FinishNewGroup("Project Action", "Project Action")
             .BeginNewGroup()
             .AddButtonTool(CustomKeys.ActionCreateNewTemplate, "Create Template", My.Resources.Images.MediaImportTemplate_32)
-            .FinishNewGroup("Template Action")
+            .FinishNewGroup("Template Action", "Template Action")
             .ViewDetailsStateToolKey = CustomKeys.ViewDetails
             ' The following is a temporary code. We keep the old method and if a client is turned on for advanced import and they dont have the application & The option to update the import type from old to advanced exists
             ' Then we should allow them to add media import from main. Once all the clients move to advanced then the media import list main form will just have an edit option. 

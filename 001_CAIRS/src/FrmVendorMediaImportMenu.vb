@@ -28,7 +28,7 @@ Partial Public Class FrmVendorMediaImportMenu
     ''' This is the column holding the file GUID, read from the selected rows in the "All File
     ''' Imports" view.
     ''' </summary>
-    Private fldGUID As String = schFile.Fn(schFile.guid_vendorMediaImportProjectFile)
+    Private fldGUID As String = schFile.Fn(Schema.VendorMediaImportProjectFile.Fields.GUID)
 
 #Region "Relate"
 
@@ -58,9 +58,9 @@ Partial Public Class FrmVendorMediaImportMenu
 
         'Add ViewListNames for the Views
         With m_actions.DisplayList.SchemaRef
-            result.ViewList.Add(.Fn(Schema.VendorMediaImportProject.guid_Vendor_Media_Import_Project))
-            result.ViewList.Add(.Fn(Schema.VendorMediaImportProject.VendorMediaImportedData))
-            result.ViewList.Add(.FnAdditional(Schema.View.VendorMediaImportList.VendorID))
+            result.ViewList.Add(.Fn(Schema.VendorMediaImportProject.Fields.GUID))
+            result.ViewList.Add(.Fn(Schema.VendorMediaImportProject.Fields.Fiscal_Year))
+            result.ViewList.Add(.Fn(Schema.VendorMediaImportProject.Fields.VendorGUID))
             ' This entry is not a schema field. DoViewGrouping, IsViewASummary and
             ' EditSelectedRecord match it by this caption.
             result.ViewList.Add(mc_ShowAllFileImports)

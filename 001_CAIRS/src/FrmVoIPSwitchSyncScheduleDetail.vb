@@ -41,7 +41,7 @@ Public Class FrmVoIPSwitchSyncScheduleDetail
         ' Every load builds a fresh controller. The earlier one is destroyed first so two
         ' controllers never drive the same grid.
         ObjectHelper.DestroyObject(m_treeSchedule)
-        m_treeSchedule = New UniqueGridTreeController(Me.grdDetail, New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.SwitchSyncScheduleDetail, Nothing))
+        m_treeSchedule = New UniqueGridTreeController(Me.grdDetail.grdPickList.UltraGrid, New ControlUtilities.Generic.UniqueActionSet(New Unique.CAIRS.Common.Actions.SwitchSyncScheduleDetail, Nothing))
 
         m_treeSchedule.LoadDataAsync(GuidFieldValue)
     End Sub

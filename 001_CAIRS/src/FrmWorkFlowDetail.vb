@@ -163,8 +163,8 @@ Public Class FrmWorkFlowDetail
         m_bandWorkFlowWorkCenter.AllowAddNewOption = Infragistics.Win.UltraWinGrid.AllowAddNew.TemplateOnBottom
 
         'Add the work center based upon the current timeframe and group by setting
-        Dim summaryType As String = WorkFlowWorkCenterAssociation.Fields.TimeFrame.ToString()
-        m_bandWorkFlowWorkCenter.ParentRowSearchColumns.Add(New UniqueModelStateItem(WorkFlowTimeFrame.Fields.TimeFrame.ToString(), summaryType))
+        Dim summaryType As String = WorkFlowWorkCenterAssociation.Fields.Time_Frame.ToString()
+        m_bandWorkFlowWorkCenter.ParentRowSearchColumns.Add(New UniqueModelStateItem(WorkFlowTimeFrame.Fields.Time_Frame.ToString(), summaryType))
 
         'Add a setting so we update this relationship whenever the summary type field changes
         m_bandWorkFlowWorkCenter.ParentRowSearchColumns.Add(New UniqueModelStateItem("Summary_GroupByField", summaryType, DbType.Byte, False))
@@ -334,10 +334,10 @@ Public Class FrmWorkFlowDetail
         Dim bResult As Boolean = True
         Dim schWorkCenter As New WorkFlowWorkCenterAssociation()
 
-        Dim fnGroupByField As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.TimeFrame)
-        Dim fnRequired As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Required)
+        Dim fnGroupByField As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Time_Frame)
+        Dim fnRequired As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure)
 
-        Dim fnTimeFrame As String = WorkFlowTimeFrame.Fields.TimeFrame.ToString
+        Dim fnTimeFrame As String = WorkFlowTimeFrame.Fields.Time_Frame.ToString
 
         Dim rootRows As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection = m_treeWorkFlow.RootRowsCollection
 
@@ -506,8 +506,8 @@ Public Class FrmWorkFlowDetail
 
         Dim rootRows As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection = m_treeWorkFlow.RootRowsCollection
 
-        Dim fnTimeFrame As String = schTimeFrame.Fn(Schema.WorkFlowTimeFrame.Fields.TimeFrame)
-        Dim fnGroupByField As String = (Schema.WorkFlowWorkCenterAssociation.Fields.TimeFrame).ToString()
+        Dim fnTimeFrame As String = schTimeFrame.Fn(Schema.WorkFlowTimeFrame.Fields.Time_Frame)
+        Dim fnGroupByField As String = (Schema.WorkFlowWorkCenterAssociation.Fields.Time_Frame).ToString()
 
         Dim modifiedTimeFrames As New List(Of SaveTimeFrameHelper)
 
@@ -675,11 +675,11 @@ Public Class FrmWorkFlowDetail
     Private Sub EditDropDownValues(ByVal sender As Object, ByVal e As System.EventArgs)
         'need to fire a form to handle the drop down values
         'we take the selected row guid and pass it to the form
-        Dim wfcfSchema As New WorkFlowCustomField
+        Dim wfcfSchema As New Schema.WorkFlowCustomField
         Dim ev As UniqueGridTreeController.BuildContextMenuEventArgs = CType(CType(sender, System.Windows.Forms.MenuItem).Tag, UniqueGridTreeController.BuildContextMenuEventArgs)
 
         'Determine if the custom field is a drop down.
-        If CInt(ev.RowManagerForClickedRow.RelatedDataRow(wfcfSchema.Fn(WorkFlowCustomField.Fields.FieldType))) <> 3 Then
+        If CInt(ev.RowManagerForClickedRow.RelatedDataRow(wfcfSchema.Fn(Schema.WorkFlowCustomField.Fields.FieldType))) <> 3 Then
             DisplayMessage.ShowMessage("You can only add dropdown information to fields with a drop down field type.")
             Exit Sub
         End If
@@ -694,7 +694,7 @@ Public Class FrmWorkFlowDetail
                 SaveDetails(True)
         End Select
 
-        Dim fieldGuid As Guid = New Guid(ev.RowManagerForClickedRow.RelatedDataRow(wfcfSchema.Fn(WorkFlowCustomField.Fields.GUID)).ToString)
+        Dim fieldGuid As Guid = New Guid(ev.RowManagerForClickedRow.RelatedDataRow(wfcfSchema.Fn(Schema.WorkFlowCustomField.Fields.GUID)).ToString)
         Dim customFieldForm As FrmCustomFieldMain = New FrmCustomFieldMain(Nothing)
         customFieldForm.ShowForm(fieldGuid)
 
@@ -737,7 +737,7 @@ Public Class FrmWorkFlowDetail
             parentGuid = CType(e.rowManagerForNewRow.ParentRowManager.RelatedDataRow("GUID"), System.Guid)
             e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowTemplateDataComponents.Fields.WorkFlowTemplateGuid.ToString(), parentGuid)
 
-            UpdatePositionFieldForNewRow(WorkFlowTemplateDataComponents.Fields.Position.ToString(), e.rowManagerForNewRow)
+            UpdatePositionFieldForNewRow(WorkFlowTemplateDataComponents.Fields.Sort_Order.ToString(), e.rowManagerForNewRow)
         End If
     End Sub
 
@@ -756,7 +756,7 @@ Public Class FrmWorkFlowDetail
                 UpdatePositionField(rowManager.RelatedUltraDataRow.ParentCollection, fnPosition)
             ElseIf rowManager.RelatedBand Is m_bandTemplateComponent Then
                 Dim compTemp As New WorkFlowTemplateDataComponents
-                Dim fnPosition As String = compTemp.Fn(WorkFlowTemplateDataComponents.Fields.Position)
+                Dim fnPosition As String = compTemp.Fn(WorkFlowTemplateDataComponents.Fields.Sort_Order)
                 UpdatePositionField(rowManager.RelatedUltraDataRow.ParentCollection, fnPosition)
             End If
 
@@ -854,34 +854,34 @@ Public Class FrmWorkFlowDetail
                 e.rowManagerForNewRow.UpdateFieldIfFound(parentGuidFieldName, GuidFieldValue)
 
                 'Everytime on a new row is added we need to set the template time frame to the current row time frame
-                Dim fldName As String = schTimeFrame.Fn(WorkFlowTimeFrame.Fields.TimeFrame, False)
+                Dim fldName As String = schTimeFrame.Fn(WorkFlowTimeFrame.Fields.Time_Frame, False)
                 ' CByte throws on a null or out-of-range number. The Catch then shows the error,
                 ' and the defaults after this line are not set.
                 Dim tFrame As Byte = CByte(e.rowManagerForNewRow.ParentRowManager.Item(fldName))
 
                 'Set the timeframe in the childband
-                Dim parentTFFieldName As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.TimeFrame, False)
+                Dim parentTFFieldName As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Time_Frame, False)
                 e.rowManagerForNewRow.UpdateFieldIfFound(parentTFFieldName, tFrame)
 
                 'Update the position
-                Dim fnPosition As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Position)
+                Dim fnPosition As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame)
                 UpdatePositionFieldForNewRow(fnPosition, e.rowManagerForNewRow)
 
                 'Updates the required flag
-                Dim FnRequeire As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Required, False)
+                Dim FnRequeire As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure, False)
                 ' New work centers are never Required. The user must mark one in the first time
                 ' frame, or ValidateTimeFrames refuses the save.
                 e.rowManagerForNewRow.UpdateFieldIfFound(FnRequeire, False)
             ElseIf e.uniqueBand Is m_bandWorkFlowComponents Then
                 Dim schComponent As New WorkFlowComponentAssociation
 
-                Dim fnParentGuid As String = schComponent.Fn(WorkFlowComponentAssociation.Fields.WorkCenterAssocGUID)
+                Dim fnParentGuid As String = schComponent.Fn(WorkFlowComponentAssociation.Fields.WorkFlowWorkCenterAssocGUID)
                 ' Components and fields link to the GUID of the work center association, not to
                 ' the work center itself.
                 e.rowManagerForNewRow.UpdateFieldIfFound(fnParentGuid, e.rowManagerForNewRow.ParentRowManager.Item(schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.GUID)))
 
                 'Updates the Enabled flag
-                Dim fnEnabled As String = schComponent.Fn(WorkFlowComponentAssociation.Fields.Enabled)
+                Dim fnEnabled As String = schComponent.Fn(WorkFlowComponentAssociation.Fields.Required)
                 e.rowManagerForNewRow.UpdateFieldIfFound(fnEnabled, False)
 
                 Dim fnPosition As String = schComponent.Fn(WorkFlowComponentAssociation.Fields.Position)
@@ -891,11 +891,11 @@ Public Class FrmWorkFlowDetail
             ElseIf e.uniqueBand Is m_bandWorkFlowFields Then
                 Dim schFields As New WorkFlowFieldAssociation
 
-                Dim fnParentGuid As String = schFields.Fn(WorkFlowFieldAssociation.Fields.WorkCenterAssocGUID)
+                Dim fnParentGuid As String = schFields.Fn(WorkFlowFieldAssociation.Fields.WorkFlowWorkCenterAssocGUID)
                 e.rowManagerForNewRow.UpdateFieldIfFound(fnParentGuid, e.rowManagerForNewRow.ParentRowManager.Item(schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.GUID)))
 
                 'Updates the Enabled flag
-                Dim fnEnabled As String = schFields.Fn(WorkFlowFieldAssociation.Fields.Enabled)
+                Dim fnEnabled As String = schFields.Fn(WorkFlowFieldAssociation.Fields.Required)
                 e.rowManagerForNewRow.UpdateFieldIfFound(fnEnabled, False)
 
                 Dim fnPosition As String = schFields.Fn(WorkFlowFieldAssociation.Fields.Position)
@@ -925,7 +925,7 @@ Public Class FrmWorkFlowDetail
             Dim rowManager As UniqueRowManager = m_treeWorkFlow.GetRowManager(e.Row)
 
             If rowManager.RelatedBand Is m_bandWorkFlowWorkCenter Then
-                Dim FnPosition As String = (WorkFlowWorkCenterAssociation.Fields.Position).ToString()
+                Dim FnPosition As String = (WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame).ToString()
                 UpdatePositionField(rowManager.RelatedUltraDataRow.ParentCollection, FnPosition)
 
             ElseIf rowManager.RelatedBand Is m_bandWorkFlowComponents Then
@@ -968,9 +968,9 @@ Public Class FrmWorkFlowDetail
         'This test comparse a field within the immediate parent row of the current uggrid control and the grid column edited
 
         If rowBand Is m_bandWorkFlowComponents Then
-            comparisonField = (WorkFlowComponentAssociation.Fields.ComponentGUID).ToString
+            comparisonField = (WorkFlowComponentAssociation.Fields.Data_Component).ToString
         ElseIf rowBand Is m_bandWorkFlowFields Then
-            comparisonField = (WorkFlowFieldAssociation.Fields.FieldDefGuid).ToString
+            comparisonField = (WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID).ToString
         ElseIf rowBand Is m_bandWorkFlowWorkCenter Then
             comparisonField = (WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID).ToString
         End If
@@ -1176,7 +1176,7 @@ Public Class FrmWorkFlowDetail
             'changing the sort order within band
             If doDropAfterTest Then
                 'updating the parent fields
-                helper.MoveRowsWithinTree(AddressOf DoDropTemplate_UpdateExistingDataComponent, AddressOf DoDropTemplate_AfterMoveDataComponent, (WorkFlowTemplateDataComponents.Fields.ComponentGUID).ToString, False)
+                helper.MoveRowsWithinTree(AddressOf DoDropTemplate_UpdateExistingDataComponent, AddressOf DoDropTemplate_AfterMoveDataComponent, (WorkFlowTemplateDataComponents.Fields.Data_Component).ToString, False)
             Else
                 'Update the drop indicator
                 m_dropIndicator = helper.UpdateDropLocationIndicator(m_dropIndicator, True, True)
@@ -1208,7 +1208,7 @@ Public Class FrmWorkFlowDetail
                                                       ByVal parentDragCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection, _
                                                       ByVal parentDropCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection)
 
-        Dim fnPosition As String = WorkFlowTemplateDataComponents.Fields.Position.ToString()
+        Dim fnPosition As String = WorkFlowTemplateDataComponents.Fields.Sort_Order.ToString()
 
         UpdatePositionField(parentDropCollection, fnPosition)
         If Not parentDragCollection Is parentDropCollection Then
@@ -1225,7 +1225,7 @@ Public Class FrmWorkFlowDetail
             If doDropAfterTest Then
                 helper.AddRowsFromDragSource(False, AddressOf DoDropTemplate_UpdateFields, _
                     (WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid).ToString, _
-                    (WorkFlowCustomField.Fields.GUID).ToString(), True)
+                    (Schema.WorkFlowCustomField.Fields.GUID).ToString(), True)
 
                 'just do all the work of saving
                 Dim fnPosition As String = (WorkFlowTemplateFields.Fields.Position).ToString()
@@ -1301,7 +1301,7 @@ Public Class FrmWorkFlowDetail
 
             If doDropAfterTest Then
                 helper.AddRowsFromDragSource(True, AddressOf DoDropTemplate_UpdateFields, _
-                    WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid.ToString, WorkFlowCustomField.Fields.GUID.ToString(), True)
+                    WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid.ToString, Schema.WorkFlowCustomField.Fields.GUID.ToString(), True)
 
                 'just do all the work of saving
                 Dim fnPosition As String = (WorkFlowTemplateFields.Fields.Position).ToString()
@@ -1322,10 +1322,10 @@ Public Class FrmWorkFlowDetail
     ''' field.
     ''' </summary>
     Private Sub DoDropTemplate_UpdateFields(ByVal newRowManager As UniqueRowManager, ByVal gridRowSource As Infragistics.Win.UltraWinGrid.UltraGridRow)
-        Dim schCustomField As New WorkFlowCustomField
+        Dim schCustomField As New Schema.WorkFlowCustomField
         Dim schRepairTempFields As New WorkFlowTemplateFields
 
-        newRowManager.UpdateFieldIfFound(schRepairTempFields.Fn(WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid, False), gridRowSource.Cells(schCustomField.Fn(WorkFlowCustomField.Fields.GUID, False)).Value)
+        newRowManager.UpdateFieldIfFound(schRepairTempFields.Fn(WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid, False), gridRowSource.Cells(schCustomField.Fn(Schema.WorkFlowCustomField.Fields.GUID, False)).Value)
 
     End Sub
 
@@ -1393,7 +1393,7 @@ Public Class FrmWorkFlowDetail
 
                 If doDropAfterTest Then
                     helper.AddRowsFromDragSource(False, AddressOf DoDropWorkFlow_UpdateDataComponentsFromTemplate, _
-                        WorkFlowComponentAssociation.Fields.ComponentGUID.ToString, WorkFlowTemplateDataComponents.Fields.ComponentGUID.ToString, True)
+                        WorkFlowComponentAssociation.Fields.Data_Component.ToString, WorkFlowTemplateDataComponents.Fields.Data_Component.ToString, True)
 
                     'just do all the work of saving
                     Dim fnPosition As String = (WorkFlowComponentAssociation.Fields.Position).ToString()
@@ -1422,7 +1422,7 @@ Public Class FrmWorkFlowDetail
             'changing the sort order within band
             If doDropAfterTest Then
                 'updating the parent fields
-                helper.MoveRowsWithinTree(AddressOf DoDropWorkFlow_UpdateExistingDataComponentsAssoc, AddressOf DoDropWorkFlow_AfterMoveDataComponents, (WorkFlowFieldAssociation.Fields.FieldDefGuid).ToString, False)
+                helper.MoveRowsWithinTree(AddressOf DoDropWorkFlow_UpdateExistingDataComponentsAssoc, AddressOf DoDropWorkFlow_AfterMoveDataComponents, (WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID).ToString, False)
             Else
                 'Update the drop indicator
                 m_dropIndicator = helper.UpdateDropLocationIndicator(m_dropIndicator, True, True)
@@ -1438,7 +1438,7 @@ Public Class FrmWorkFlowDetail
                     (ByVal helper As DropTreeHelper, ByVal rowToUpdate As UniqueRowManager)
 
         Dim parentWorkCenterGuid As String = WorkFlowWorkCenterAssociation.Fields.GUID.ToString()
-        Dim dcGuid As String = WorkFlowComponentAssociation.Fields.WorkCenterAssocGUID.ToString()
+        Dim dcGuid As String = WorkFlowComponentAssociation.Fields.WorkFlowWorkCenterAssocGUID.ToString()
 
         helper.UpdateRowParentKeyValueFromDropTargetRow(rowToUpdate, parentWorkCenterGuid, dcGuid)
     End Sub
@@ -1468,8 +1468,8 @@ Public Class FrmWorkFlowDetail
 
 
         Dim DcPosition As String = schRepairFields.Fn(WorkFlowComponentAssociation.Fields.Position, False)
-        newRowManager.UpdateFieldIfFound(schRepairFields.Fn(WorkFlowComponentAssociation.Fields.ComponentGUID, False), gridRowSource.Cells(schRepairTempFields.Fn(WorkFlowTemplateDataComponents.Fields.ComponentGUID, False)).Value)
-        newRowManager.UpdateFieldIfFound(schRepairFields.Fn(WorkFlowComponentAssociation.Fields.Enabled, False), False)
+        newRowManager.UpdateFieldIfFound(schRepairFields.Fn(WorkFlowComponentAssociation.Fields.Data_Component, False), gridRowSource.Cells(schRepairTempFields.Fn(WorkFlowTemplateDataComponents.Fields.Data_Component, False)).Value)
+        newRowManager.UpdateFieldIfFound(schRepairFields.Fn(WorkFlowComponentAssociation.Fields.Required, False), False)
         newRowManager.UpdateFieldIfFound(DcPosition, newRowManager.RelatedUltraDataRow.Index + 1)
 
     End Sub
@@ -1482,7 +1482,7 @@ Public Class FrmWorkFlowDetail
             'Dragging from fields
             If doDropAfterTest Then
                 helper.AddRowsFromDragSource(False, AddressOf DoDropWorkFlow_UpdateFieldsFromFieldList, _
-                    (WorkFlowFieldAssociation.Fields.FieldDefGuid).ToString, (WorkFlowCustomField.Fields.GUID).ToString(), True)
+                    (WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID).ToString, (Schema.WorkFlowCustomField.Fields.GUID).ToString(), True)
 
                 'just do all the work of saving
                 Dim fnPosition As String = (WorkFlowFieldAssociation.Fields.Position).ToString()
@@ -1498,7 +1498,7 @@ Public Class FrmWorkFlowDetail
                 'Dragging from main grid
                 If doDropAfterTest Then
                     helper.AddRowsFromDragSource(False, AddressOf DoDropWorkFlow_UpdateFieldsFromTemplate, _
-                        WorkFlowFieldAssociation.Fields.FieldDefGuid.ToString, WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid.ToString(), True)
+                        WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID.ToString, WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid.ToString(), True)
 
                     'just do all the work of saving
                     Dim fnPosition As String = (WorkFlowFieldAssociation.Fields.Position).ToString()
@@ -1530,7 +1530,7 @@ Public Class FrmWorkFlowDetail
             'changing the sort order within band
             If doDropAfterTest Then
                 'updating the parent fields
-                helper.MoveRowsWithinTree(AddressOf DoDropWorkFlow_UpdateExistingFieldAssoc, AddressOf DoDropWorkFlow_AfterMoveField, (WorkFlowFieldAssociation.Fields.FieldDefGuid).ToString, False)
+                helper.MoveRowsWithinTree(AddressOf DoDropWorkFlow_UpdateExistingFieldAssoc, AddressOf DoDropWorkFlow_AfterMoveField, (WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID).ToString, False)
             Else
                 'Update the drop indicator
                 m_dropIndicator = helper.UpdateDropLocationIndicator(m_dropIndicator, True, True)
@@ -1546,7 +1546,7 @@ Public Class FrmWorkFlowDetail
                     (ByVal helper As DropTreeHelper, ByVal rowToUpdate As UniqueRowManager)
 
         Dim parentWorkCenterGuid As String = WorkFlowWorkCenterAssociation.Fields.GUID.ToString()
-        Dim fieldGuid As String = WorkFlowFieldAssociation.Fields.WorkCenterAssocGUID.ToString()
+        Dim fieldGuid As String = WorkFlowFieldAssociation.Fields.WorkFlowWorkCenterAssocGUID.ToString()
 
         helper.UpdateRowParentKeyValueFromDropTargetRow(rowToUpdate, parentWorkCenterGuid, fieldGuid)
     End Sub
@@ -1570,12 +1570,12 @@ Public Class FrmWorkFlowDetail
     ''' </summary>
     Private Sub DoDropWorkFlow_UpdateFieldsFromFieldList(ByVal newRowManager As UniqueRowManager, _
                                                           ByVal gridRowSource As Infragistics.Win.UltraWinGrid.UltraGridRow)
-        Dim schCustomField As New WorkFlowCustomField
+        Dim schCustomField As New Schema.WorkFlowCustomField
         Dim schField As New WorkFlowFieldAssociation
 
         Dim fnPosition As String = schField.Fn(WorkFlowFieldAssociation.Fields.Position, False)
-        newRowManager.UpdateFieldIfFound(schField.Fn(WorkFlowFieldAssociation.Fields.FieldDefGuid, False), gridRowSource.Cells(schCustomField.Fn(WorkFlowCustomField.Fields.GUID, False)).Value)
-        newRowManager.UpdateFieldIfFound(schField.Fn(WorkFlowFieldAssociation.Fields.Enabled, False), False)
+        newRowManager.UpdateFieldIfFound(schField.Fn(WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID, False), gridRowSource.Cells(schCustomField.Fn(Schema.WorkFlowCustomField.Fields.GUID, False)).Value)
+        newRowManager.UpdateFieldIfFound(schField.Fn(WorkFlowFieldAssociation.Fields.Required, False), False)
         newRowManager.UpdateFieldIfFound(fnPosition, newRowManager.RelatedUltraDataRow.Index + 1)
     End Sub
 
@@ -1590,8 +1590,8 @@ Public Class FrmWorkFlowDetail
         Dim schRepairFieldAssoc As New WorkFlowFieldAssociation
 
         Dim FnPosition As String = schRepairFieldAssoc.Fn(WorkFlowFieldAssociation.Fields.Position, False)
-        newRowManager.UpdateFieldIfFound(schRepairFieldAssoc.Fn(WorkFlowFieldAssociation.Fields.FieldDefGuid, False), gridRowSource.Cells(schRepairTempFields.Fn(WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid, False)).Value)
-        newRowManager.UpdateFieldIfFound(schRepairFieldAssoc.Fn(WorkFlowFieldAssociation.Fields.Enabled, False), False)
+        newRowManager.UpdateFieldIfFound(schRepairFieldAssoc.Fn(WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID, False), gridRowSource.Cells(schRepairTempFields.Fn(WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid, False)).Value)
+        newRowManager.UpdateFieldIfFound(schRepairFieldAssoc.Fn(WorkFlowFieldAssociation.Fields.Required, False), False)
         newRowManager.UpdateFieldIfFound(FnPosition, newRowManager.RelatedUltraDataRow.Index + 1)
     End Sub
 
@@ -1612,7 +1612,7 @@ Public Class FrmWorkFlowDetail
 
             If doDropAfterTest Then
                 helper.AddRowsFromDragSource(True, AddressOf DoDropWorkFlow_UpdateWorkCenter, _
-                    WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID.ToString, WorkFlowCustomField.Fields.GUID.ToString(), True)
+                    WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID.ToString, Schema.WorkFlowCustomField.Fields.GUID.ToString(), True)
             End If
 
             'just do all the work of saving
@@ -1648,7 +1648,7 @@ Public Class FrmWorkFlowDetail
             Dim newParentRowManager As UniqueRowManager = m_treeWorkFlow.GetRowManager(newParentRow)
             ' The new frame is numbered by position: with three frames present it lands at index 3
             ' and gets TimeFrame 4. The number is read back as a Byte, so it must stay below 256.
-            newParentRowManager.UpdateFieldIfFound(schWorkFlowTimeFrame.Fn(WorkFlowTimeFrame.Fields.TimeFrame, False), newParentRow.Index + 1)
+            newParentRowManager.UpdateFieldIfFound(schWorkFlowTimeFrame.Fn(WorkFlowTimeFrame.Fields.Time_Frame, False), newParentRow.Index + 1)
 
             ' If the add cannot be finalized, the half-made row is cancelled and removed and the
             ' drop is refused.
@@ -1701,10 +1701,10 @@ Public Class FrmWorkFlowDetail
             'Dragging from repairs
             If doDropAfterTest Then
                 helper.AddRowsFromDragSource(False, AddressOf DoDropWorkFlow_UpdateWorkCenter, _
-                    WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID.ToString, WorkFlowCustomField.Fields.GUID.ToString(), True)
+                    WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID.ToString, Schema.WorkFlowCustomField.Fields.GUID.ToString(), True)
 
                 'just do all the work of saving
-                Dim fnPosition As String = (WorkFlowWorkCenterAssociation.Fields.Position).ToString()
+                Dim fnPosition As String = (WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame).ToString()
                 UpdatePositionField(helper, fnPosition)
             Else
                 'Update the drop indicator
@@ -1758,7 +1758,7 @@ Public Class FrmWorkFlowDetail
                     (m_bandWorkFlowFields, doDropAfterTest) Then Return DragDropEffects.None
 
             If doDropAfterTest Then
-                helper.MoveRowsWithinTree(AddressOf DoDropWorkFlow_UpdateExistingFieldAssoc, AddressOf DoDropWorkFlow_AfterMoveField, (WorkFlowFieldAssociation.Fields.FieldDefGuid).ToString, True)
+                helper.MoveRowsWithinTree(AddressOf DoDropWorkFlow_UpdateExistingFieldAssoc, AddressOf DoDropWorkFlow_AfterMoveField, (WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID).ToString, True)
             End If
             Return DragDropEffects.Move
         End If
@@ -1774,7 +1774,7 @@ Public Class FrmWorkFlowDetail
         'Dragging from main grid
         If doDropAfterTest Then
             helper.AddRowsFromDragSource(True, AddressOf DoDropWorkFlow_UpdateDataComponentsFromTemplate, _
-                WorkFlowComponentAssociation.Fields.ComponentGUID.ToString, WorkFlowTemplateDataComponents.Fields.ComponentGUID.ToString(), True)
+                WorkFlowComponentAssociation.Fields.Data_Component.ToString, WorkFlowTemplateDataComponents.Fields.Data_Component.ToString(), True)
 
             'just do all the work of saving
             Dim fnPosition As String = (WorkFlowComponentAssociation.Fields.Position).ToString()
@@ -1793,7 +1793,7 @@ Public Class FrmWorkFlowDetail
         'Dragging from main grid
         If doDropAfterTest Then
             helper.AddRowsFromDragSource(True, AddressOf DoDropWorkFlow_UpdateFieldsFromTemplate, _
-                WorkFlowFieldAssociation.Fields.FieldDefGuid.ToString, WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid.ToString(), True)
+                WorkFlowFieldAssociation.Fields.WorkFlowCustomFieldGUID.ToString, WorkFlowTemplateFields.Fields.WorkFlowTemplateFieldDefGuid.ToString(), True)
 
             'just do all the work of saving
             Dim fnPosition As String = (WorkFlowFieldAssociation.Fields.Position).ToString()
@@ -1849,10 +1849,10 @@ Public Class FrmWorkFlowDetail
                                                 ByVal gridRowSource As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim schMasterRecord As New WorkCenter
         Dim schWorkFlowWorkCenters As New WorkFlowWorkCenterAssociation
-        Dim fnPosition As String = schWorkFlowWorkCenters.Fn(WorkFlowWorkCenterAssociation.Fields.Position, False)
+        Dim fnPosition As String = schWorkFlowWorkCenters.Fn(WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame, False)
 
         newRowManager.UpdateFieldIfFound(schWorkFlowWorkCenters.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID, False), gridRowSource.Cells(schMasterRecord.Fn(WorkCenter.Fields.GUID, False)).Value)
-        newRowManager.UpdateFieldIfFound(schWorkFlowWorkCenters.Fn(WorkFlowWorkCenterAssociation.Fields.Required, False), False)
+        newRowManager.UpdateFieldIfFound(schWorkFlowWorkCenters.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure, False), False)
         newRowManager.UpdateFieldIfFound(fnPosition, newRowManager.RelatedUltraDataRow.Index + 1)
     End Sub
 
@@ -1863,8 +1863,8 @@ Public Class FrmWorkFlowDetail
     Private Sub DoDropWorkFlow_UpdateExistingWorkCenterAssoc _
                     (ByVal helper As DropTreeHelper, ByVal rowToUpdate As UniqueRowManager)
 
-        Dim parentTimeFrameGuid As String = WorkFlowTimeFrame.Fields.TimeFrame.ToString()
-        Dim workCenterTimeFrameGuid As String = WorkFlowWorkCenterAssociation.Fields.TimeFrame.ToString()
+        Dim parentTimeFrameGuid As String = WorkFlowTimeFrame.Fields.Time_Frame.ToString()
+        Dim workCenterTimeFrameGuid As String = WorkFlowWorkCenterAssociation.Fields.Time_Frame.ToString()
 
         helper.UpdateRowParentKeyValueFromDropTargetRow(rowToUpdate, parentTimeFrameGuid, workCenterTimeFrameGuid)
     End Sub
@@ -1878,7 +1878,7 @@ Public Class FrmWorkFlowDetail
                        ByVal parentDragCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection, _
                        ByVal parentDropCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection)
 
-        Dim fnPosition As String = WorkFlowWorkCenterAssociation.Fields.Position.ToString
+        Dim fnPosition As String = WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame.ToString
         UpdatePositionField(parentDropCollection, fnPosition)
 
         If Not parentDragCollection Is parentDropCollection Then

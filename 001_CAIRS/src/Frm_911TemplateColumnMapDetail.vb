@@ -70,7 +70,7 @@ Public Class Frm_911TemplateColumnMapDetail
 
         ' Emergency Response Location sources get no switch mappings, so all switch columns are
         ' hidden and none of their dropdowns are built.
-        If m_lastInputSource = InputDataSource.EmergencyResponseLocation Then
+        If m_lastInputSource = InputDataSource.Emergency_Response_Location Then
             HideCustomSwitchColumns()
         Else
 
@@ -118,29 +118,29 @@ Public Class Frm_911TemplateColumnMapDetail
             ' editing back on for the mapping band.
             .Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
 
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Mapping_Field.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
+            .Columns(StateItems.Template911.Custom_Mapping_Table).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
+            .Columns(StateItems.Template911.Custom_Mapping_Field).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
             .Columns("Cisco_Custom_Mapping_Source").CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
             .Columns("Cisco_Custom_Mapping_Field").CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
             .Columns("AS5300_Custom_Mapping_Source").CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
             .Columns("AS5300_Custom_Mapping_Field").CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
             .Columns("CALTETIX_Custom_Mapping_Source").CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
             .Columns("CALTETIX_Custom_Mapping_Field").CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Value.ToString).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
+            .Columns(StateItems.Template911.Custom_Value).CellActivation = Infragistics.Win.UltraWinGrid.Activation.AllowEdit
 
             ' A single click puts the fixed-value cell straight into edit mode, because it is free
             ' text rather than a dropdown.
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Value.ToString).CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.Edit
+            .Columns(StateItems.Template911.Custom_Value).CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.Edit
 
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Mapping_Field.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
+            .Columns(StateItems.Template911.Custom_Mapping_Table).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
+            .Columns(StateItems.Template911.Custom_Mapping_Field).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
             .Columns("Cisco_Custom_Mapping_Source").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
             .Columns("Cisco_Custom_Mapping_Field").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
             .Columns("AS5300_Custom_Mapping_Source").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
             .Columns("AS5300_Custom_Mapping_Field").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
             .Columns("CALTETIX_Custom_Mapping_Source").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
             .Columns("CALTETIX_Custom_Mapping_Field").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
-            .Columns(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Edit
+            .Columns(StateItems.Template911.Custom_Value).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Edit
 
         End With
 
@@ -169,14 +169,14 @@ Public Class Frm_911TemplateColumnMapDetail
 
         dt_dropDown = UpdateTableNameDropdown__Initialize()
 
-        If m_lastInputSource = InputDataSource.EmergencyResponseLocation Then
+        If m_lastInputSource = InputDataSource.Emergency_Response_Location Then
             UpdateTableNameDropdown_EmergencyResponseLocation(dt_dropDown)
         Else
             UpdateTableNameDropdown_Standard(dt_dropDown)
         End If
 
 
-        UpdateTableNameDropdown__ApplyToGrid(dt_dropDown, Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString)
+        UpdateTableNameDropdown__ApplyToGrid(dt_dropDown, StateItems.Template911.Custom_Mapping_Table)
     End Sub
 
     Private Sub UpdateTableNameDropdown__ApplyToGrid(dtDrop As DataTable, tableNameColumn As String)
@@ -318,16 +318,16 @@ Public Class Frm_911TemplateColumnMapDetail
 
 
         Dim objDummy As New Interface911_ColumnMapping
-        Dim strInterface911_Mapping_Table As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Interface_911_Mapping_Table)
-        Dim strCustom_Mapping_Table As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Custom_Mapping_Table)
-        Dim strCustom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Custom_Mapping_Field)
-        Dim strCisco_Custom_Mapping_Source As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Cisco_Custom_Mapping_Source)
-        Dim strCisco_Custom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Cisco_Custom_Mapping_Field)
-        Dim strAS5300_Custom_Mapping_Source As String = objDummy.Fn(Interface911_ColumnMapping.Fields.AS5300_Custom_Mapping_Source)
-        Dim strAS5300_Custom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.AS5300_Custom_Mapping_Field)
-        Dim strCALTETIX_Custom_Mapping_Source As String = objDummy.Fn(Interface911_ColumnMapping.Fields.CALTETIX_Custom_Mapping_Source)
-        Dim strCALTETIX_Custom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.CALTETIX_Custom_Mapping_Field)
-        Dim strCustom_Value As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Custom_Value)
+        Dim strInterface911_Mapping_Table As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Index_911)
+        Dim strCustom_Mapping_Table As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Table_Name)
+        Dim strCustom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Field_Name)
+        Dim strCisco_Custom_Mapping_Source As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Cisco_Source_Name)
+        Dim strCisco_Custom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Cisco_Field_Name)
+        Dim strAS5300_Custom_Mapping_Source As String = objDummy.Fn(Interface911_ColumnMapping.Fields.AS5300_Source_Name)
+        Dim strAS5300_Custom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.AS5300_Field_Name)
+        Dim strCALTETIX_Custom_Mapping_Source As String = objDummy.Fn(Interface911_ColumnMapping.Fields.CALTETIX_Source_Name)
+        Dim strCALTETIX_Custom_Mapping_Field As String = objDummy.Fn(Interface911_ColumnMapping.Fields.CALTETIX_Field_Name)
+        Dim strCustom_Value As String = objDummy.Fn(Interface911_ColumnMapping.Fields.Set_Value)
 
         ' DataColumns added by name alone default to String, so every value is stored as text.
         dtData.Columns.Add(strInterface911_Mapping_Table)
@@ -450,27 +450,27 @@ Public Class Frm_911TemplateColumnMapDetail
         onEventColumnName = CType(e.Cell, Infragistics.Win.UltraWinGrid.UltraGridCell).Column.Key
 
         Select Case onEventColumnName
-            Case Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString
-                GridFieldNameDropdown(grdUpdated, e.Cell, Interface911_ColumnMapping.Fields.Custom_Mapping_Field.ToString)
+            Case StateItems.Template911.Custom_Mapping_Table
+                GridFieldNameDropdown(grdUpdated, e.Cell, StateItems.Template911.Custom_Mapping_Field)
                 ' Picking a table clears the fixed value, because a row holds either a source
                 ' mapping or a fixed value. Clearing the table back to empty leaves Custom_Value
                 ' as it is.
-                If e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString).Value.ToString <> "" Then
-                    e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value = String.Empty
+                If e.Cell.Row.Cells(StateItems.Template911.Custom_Mapping_Table).Value.ToString <> "" Then
+                    e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value = String.Empty
                 End If
 
 
-            Case Interface911_ColumnMapping.Fields.Custom_Mapping_Field.ToString
+            Case StateItems.Template911.Custom_Mapping_Field
                 ' Moving a field from "NONE" to empty also empties its table cell, so the pair is
                 ' cleared together.
                 If e.Cell.OriginalValue.ToString = "NONE" AndAlso e.Cell.Value.ToString = "" Then
-                    e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString).Value = String.Empty
+                    e.Cell.Row.Cells(StateItems.Template911.Custom_Mapping_Table).Value = String.Empty
                 End If
 
             Case "Cisco_Custom_Mapping_Source"
                 GridFieldNameDropdown(grdUpdated, e.Cell, "Cisco_Custom_Mapping_Field")
                 If e.Cell.Row.Cells("Cisco_Custom_Mapping_Source").Value.ToString <> "" Then
-                    e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value = String.Empty
+                    e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value = String.Empty
                 End If
 
 
@@ -482,7 +482,7 @@ Public Class Frm_911TemplateColumnMapDetail
             Case "AS5300_Custom_Mapping_Source"
                 GridFieldNameDropdown(grdUpdated, e.Cell, "AS5300_Custom_Mapping_Field")
                 If e.Cell.Row.Cells("AS5300_Custom_Mapping_Source").Value.ToString <> "" Then
-                    e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value = String.Empty
+                    e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value = String.Empty
                 End If
 
 
@@ -494,7 +494,7 @@ Public Class Frm_911TemplateColumnMapDetail
             Case "CALTETIX_Custom_Mapping_Source"
                 GridFieldNameDropdown(grdUpdated, e.Cell, "CALTETIX_Custom_Mapping_Field")
                 If e.Cell.Row.Cells("CALTETIX_Custom_Mapping_Source").Value.ToString <> "" Then
-                    e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value = String.Empty
+                    e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value = String.Empty
                 End If
 
 
@@ -503,13 +503,13 @@ Public Class Frm_911TemplateColumnMapDetail
                     e.Cell.Row.Cells("CALTETIX_Custom_Mapping_Source").Value = String.Empty
                 End If
 
-            Case Interface911_ColumnMapping.Fields.Custom_Value.ToString
+            Case StateItems.Template911.Custom_Value
 
                 ' A non-empty fixed value clears the table and every switch source on the row.
                 ' Without this, the row would carry both a source mapping and a fixed value.
-                If Not IsDBNull(e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value) Then
-                    If e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value.ToString <> "" Then
-                        e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Mapping_Table.ToString).Value = String.Empty
+                If Not IsDBNull(e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value) Then
+                    If e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value.ToString <> "" Then
+                        e.Cell.Row.Cells(StateItems.Template911.Custom_Mapping_Table).Value = String.Empty
 
                         e.Cell.Row.Cells("Cisco_Custom_Mapping_Source").Value = String.Empty
                         e.Cell.Row.Cells("AS5300_Custom_Mapping_Source").Value = String.Empty
@@ -523,8 +523,8 @@ Public Class Frm_911TemplateColumnMapDetail
                         If fm911.CustomSizeName <> "" Then
                             Dim lngCustom_Value_Length As Integer = CType(e.Cell.Row.Cells(fm911.CustomSizeName).Value, Integer)
 
-                            If Len(e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value) > lngCustom_Value_Length Then
-                                e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value = Trim(Strings.Left(e.Cell.Row.Cells(Interface911_ColumnMapping.Fields.Custom_Value.ToString).Value.ToString, lngCustom_Value_Length))
+                            If Len(e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value) > lngCustom_Value_Length Then
+                                e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value = Trim(Strings.Left(e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value.ToString, lngCustom_Value_Length))
                             End If
                         End If
                     End If
@@ -590,7 +590,7 @@ Public Class Frm_911TemplateColumnMapDetail
         dtDrop.Columns.Add("DataVALUE", GetType(String))
 
         If Not schemaObj Is Nothing Then
-            Dim fieldColl As DBFieldCollection = schemaObj.DBFields
+            Dim fieldColl As DBFieldCollection = CType(schemaObj, IClsDataDefinition).DataFields
             For Each f As DBField In fieldColl
                 ' Guid fields are left out of the field list. A table name with no schema class
                 ' yields an empty list, with no blank entry.

@@ -70,11 +70,11 @@ Partial Public Class Frm_911TemplateDetails
 
         ' Format "MMddyy" yields six characters, the same width as
         ' e911_NENA_Header_ExtractDate_Size.
-        Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.LastExecutedDate.ToString, False, True, False) = Format(Now, "MMddyy")
+        Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.Extract_Date.ToString, False, True, False) = Format(Now, "MMddyy")
 
         Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.CreateByHand.ToString, False, True, False) = False
         Dim templateFormat As Template911.Format911
-        templateFormat = CType(Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.FORMAT_TYPE.ToString, True, False, False), Template911.Format911)
+        templateFormat = CType(Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.Format_911.ToString, True, False, False), Template911.Format911)
         ' Runs after the defaults above are written, so that format rules can hide, null or
         ' default them.
         FilterTemplateColumn(templateFormat)
@@ -117,7 +117,7 @@ Partial Public Class Frm_911TemplateDetails
     Private Sub TemplateCellUpdated(ByVal sender As Object, ByVal e As CellEventArgs)
         ' An invalid address is replaced with DBNull. That change raises this event again, but the
         ' DBNull check stops it from looping.
-        If (e.Cell.Column.Key = Schema.Interface911.Fields.Email.ToString) AndAlso (e.Cell.Value IsNot DBNull.Value) Then
+        If (e.Cell.Column.Key = Schema.Interface911.Fields.Email_Address.ToString) AndAlso (e.Cell.Value IsNot DBNull.Value) Then
             If (StringManip.ValidateEmailAddress(e.Cell.Value.ToString) = False) Then
                 MsgBox("Email entered is invalid")
                 e.Cell.Value = DBNull.Value
@@ -125,7 +125,7 @@ Partial Public Class Frm_911TemplateDetails
         End If
         ' A format change re-applies that format's column visibility, nulling and defaults. It
         ' also enables the ColumnMapping tool only when the format supports column mapping.
-        If (e.Cell.Column.Key = Schema.Interface911.Fields.FORMAT_TYPE.ToString) Then
+        If (e.Cell.Column.Key = Schema.Interface911.Fields.Format_911.ToString) Then
             Dim format As Template911.Format911 = CType(e.Cell.Value, Template911.Format911)
             FilterTemplateColumn(format)
             Dim helper As Unique.Framework.SystemSetting.Data.Interface911.IFormatManager = Unique.Framework.SystemSetting.Data.Interface911.FormatManager.GetFormat(format)
@@ -134,7 +134,7 @@ Partial Public Class Frm_911TemplateDetails
     End Sub
 
     Private Sub TemplateCellClicked(ByVal sender As Object, ByVal e As DoubleClickCellEventArgs)
-        If (e.Cell.Column.Key = Schema.Interface911.Fields.FILE_PATH.ToString) Then
+        If (e.Cell.Column.Key = Schema.Interface911.Fields.Path.ToString) Then
             Dim location As New FrmGenericBrowseForFolder
             location.ShowIt("Select location for interface...")
             Dim directory As String = location.Directory
@@ -146,7 +146,7 @@ Partial Public Class Frm_911TemplateDetails
             If (InStr(directory, ":\") < (num - 1)) Then
                 directory = (directory & "\")
             End If
-            Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.FILE_PATH.ToString, False, True, False) = directory
+            Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.Path.ToString, False, True, False) = directory
         End If
     End Sub
 

@@ -246,7 +246,7 @@ Public Class Frm_911TemplateMain
     End Function
 
     Private Function GetStandardOnly() As Boolean
-        Dim l_standardOnly As Object = m_frm911InterfaceTemplate.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface911.Fields.Standard_Only.ToString(), True, False, False)
+        Dim l_standardOnly As Object = m_frm911InterfaceTemplate.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface911.Fields.Standard_Records_Only.ToString(), True, False, False)
         Return ConvHelper.TryBoolean(l_standardOnly, False)
     End Function
 
@@ -340,9 +340,9 @@ Public Class Frm_911TemplateMain
     ''' </summary>
     Private Function WasChangesToNENAandCSVChangeFile() As Boolean
         Dim l_selectedFormat As Unique.DTO.Table.Template911.Format911 = CType(m_frm911InterfaceTemplate.amcDetails.DisplayData.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString), Unique.DTO.Table.Template911.Format911)
-        If l_selectedFormat = Unique.DTO.Table.Template911.Format911.NENA2 OrElse l_selectedFormat = Unique.DTO.Table.Template911.Format911.CSV Then
+        If l_selectedFormat = Unique.DTO.Table.Template911.Format911.NENA OrElse l_selectedFormat = Unique.DTO.Table.Template911.Format911.CSV Then
             Dim l_selectedInitializeOrChange As Unique.DTO.Table.Template911.NENAStatus = CType(m_frm911InterfaceTemplate.amcDetails.DisplayData.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.Interface911.Fields.Initialize_or_Change.ToString), Unique.DTO.Table.Template911.NENAStatus)
-            If l_selectedInitializeOrChange = Unique.DTO.Table.Template911.NENAStatus.Initialize Then
+            If l_selectedInitializeOrChange = Unique.DTO.Table.Template911.NENAStatus.I Then
                 If m_frm911InterfaceTemplate.HasChanges Then Return True
                 If m_frmColMap IsNot Nothing AndAlso m_frmColMap.HasChanges Then Return True
             End If

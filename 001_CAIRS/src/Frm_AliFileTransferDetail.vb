@@ -36,7 +36,7 @@ Public Class Frm_AliFileTransferDetail
         'Call the base function and return the value back
         m_Interface911GUID = detailRecordGuid
         If Me.IsNewRecord Then
-            Me.Value(AliFileTransfer.Fields.Interface911GUID.ToString, True, False) = detailRecordGuid
+            Me(AliFileTransfer.Fields.Interface911GUID.ToString, True, False) = detailRecordGuid
         End If
         ' The list is keyed by this record's own guid, not by detailRecordGuid, which a new record
         ' stores as its Interface_911 foreign key.

@@ -58,7 +58,7 @@ Public Class Frm_ImportAssociationDetails
         Me.m_modelState.HashTable.Add("CustomDropDown", True)
         Me.m_modelState.HashTable.Add("ImportExternalData.CallerIsAssociationScreen", True)
         ' The action type is taken from the project row of the parent form.
-        Me.m_modelState.HashTable.Add("ImportExternalData.ActionType", CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ACTION_TYPE.ToString))
+        Me.m_modelState.HashTable.Add("ImportExternalData.ActionType", CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString))
 
     End Sub
 
@@ -88,8 +88,8 @@ Public Class Frm_ImportAssociationDetails
 
         ' This requires MdiParent to be a FrmGenericEditMain whose "DataSet" holds the import
         ' project in Tables(0).Rows(0). Otherwise the cast or indexing throws.
-        Dim strCurrConnection As String = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.CONNECTION_STRING.ToString).ToString()
-        Dim strCurrQuery As String = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.USER_QUERY_EXPRESSION.ToString).ToString()
+        Dim strCurrConnection As String = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ConnString.ToString).ToString()
+        Dim strCurrQuery As String = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Query.ToString).ToString()
 
         ' The rebuild is skipped when the connection string and query are unchanged since the last
         ' successful load. Pass refresh = True to force it.
@@ -192,8 +192,8 @@ Public Class Frm_ImportAssociationDetails
                         ' A saved mapping is restored only while its source column still appears
                         ' in the ValueKEY list of the current query. Mappings to target fields
                         ' that no longer exist throw ArgumentException and are dropped.
-                        If r(Schema.ImportFieldAssoc.Fields.FLD_NAME_REPLACE.ToString) Is Nothing OrElse IsTableContains(dt, dcVal, r(Schema.ImportFieldAssoc.Fields.FLD_NAME_REPLACE.ToString)) Then
-                            dr(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = r(Schema.ImportFieldAssoc.Fields.FLD_NAME_REPLACE.ToString)
+                        If r(Schema.ImportFieldAssoc.Fields.SrcField.ToString) Is Nothing OrElse IsTableContains(dt, dcVal, r(Schema.ImportFieldAssoc.Fields.SrcField.ToString)) Then
+                            dr(r(Schema.ImportFieldAssoc.Fields.DestField.ToString).ToString) = r(Schema.ImportFieldAssoc.Fields.SrcField.ToString)
                         End If
                     Catch ex As ArgumentException
                     End Try
@@ -236,7 +236,7 @@ Public Class Frm_ImportAssociationDetails
                 Next
             Next
 
-            Dim strActionType As String = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ACTION_TYPE.ToString).ToString()
+            Dim strActionType As String = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString()
 
             ' The dependency grid is built when the action type defines dependency fields. For
             ' BilledAssignmentAccount it is built even without them, in which case the table has
@@ -271,7 +271,7 @@ Public Class Frm_ImportAssociationDetails
                     ' ArgumentException and are skipped.
                     For Each r As DataRow In m_dtSaved_DependencyAssoc.Rows
                         Try
-                            depDR(r(Schema.ImportDependencyAssoc.Fields.FLD_NAME.ToString).ToString) = r(Schema.ImportDependencyAssoc.Fields.FLD_NAME_REPLACE.ToString)
+                            depDR(r(Schema.ImportDependencyAssoc.Fields.DestField.ToString).ToString) = r(Schema.ImportDependencyAssoc.Fields.SrcField.ToString)
                         Catch ex As ArgumentException
                             'won't set row value
                         End Try
@@ -359,13 +359,13 @@ Public Class Frm_ImportAssociationDetails
                         ' Saved defaults for Guid columns are parsed from their stored text, and
                         ' unparseable text leaves the cell blank. Fields missing from the table
                         ' raise ArgumentException and are skipped.
-                        If CType(Me.m_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) IsNot Nothing AndAlso CType(Me.m_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString).DataType Is GetType(Guid) Then
+                        If CType(Me.m_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(r(Schema.ImportFieldAssoc.Fields.DestField.ToString).ToString) IsNot Nothing AndAlso CType(Me.m_modelState.HashTable("DataSet"), DataSet).Tables(0).Columns(r(Schema.ImportFieldAssoc.Fields.DestField.ToString).ToString).DataType Is GetType(Guid) Then
                             Try
-                                drDefaultValue(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = New Guid(r(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString).ToString)
+                                drDefaultValue(r(Schema.ImportFieldAssoc.Fields.DestField.ToString).ToString) = New Guid(r(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString).ToString)
                             Catch ex As FormatException
                             End Try
                         Else
-                            drDefaultValue(r(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString).ToString) = r(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString)
+                            drDefaultValue(r(Schema.ImportFieldAssoc.Fields.DestField.ToString).ToString) = r(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString)
                         End If
                     Catch ex As ArgumentException
                     End Try
@@ -385,7 +385,7 @@ Public Class Frm_ImportAssociationDetails
 
                 ' Columns whose drop-down is not enabled for the project's action type are hidden
                 ' in the default-values grid.
-                If Not Unique.CAIRS.Common.ImportDropDown.IsDropDownEnabled(CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ACTION_TYPE.ToString).ToString(), col.ColumnName) Then col.ExtendedProperties("IsHidden") = True
+                If Not Unique.CAIRS.Common.ImportDropDown.IsDropDownEnabled(CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString(), col.ColumnName) Then col.ExtendedProperties("IsHidden") = True
             Next
 
             Try
@@ -455,8 +455,8 @@ Public Class Frm_ImportAssociationDetails
 
             'INITIALIZE connection
             Dim ds As DataSet = CType(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet)
-            Dim strConnString As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.CONNECTION_STRING.ToString).ToString
-            Dim oSourceSQL As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.USER_QUERY_EXPRESSION.ToString).ToString.Replace(vbCrLf, " ")
+            Dim strConnString As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ConnString.ToString).ToString
+            Dim oSourceSQL As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Query.ToString).ToString.Replace(vbCrLf, " ")
 
             ' The source query is altered so it returns no rows, only its columns. The CRLF
             ' replacement above lets " WHERE " be found across line breaks. Example: "SELECT a
@@ -532,9 +532,9 @@ Public Class Frm_ImportAssociationDetails
         dsMult.Tables.Add(dt)
 
         dt.Columns.Add(Schema.ImportFieldAssoc.Fields.GUID.ToString, GetType(Guid))
-        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.GUID_IMPORT_PROJECT.ToString, GetType(Guid))
-        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.FLD_NAME_REPLACE.ToString, GetType(String))
-        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString, GetType(String))
+        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.ImportProjGUID.ToString, GetType(Guid))
+        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.SrcField.ToString, GetType(String))
+        dt.Columns.Add(Schema.ImportFieldAssoc.Fields.DestField.ToString, GetType(String))
         dt.Columns.Add(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString, GetType(String))
 
         Dim external_src_data_table As DataTable = CType(Me.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0)
@@ -546,9 +546,9 @@ Public Class Frm_ImportAssociationDetails
         For Each dc As DataColumn In external_src_data_table.Columns
             Dim dr As DataRow = dt.NewRow
             dr(Schema.ImportFieldAssoc.Fields.GUID.ToString) = System.Guid.NewGuid
-            dr(Schema.ImportFieldAssoc.Fields.GUID_IMPORT_PROJECT.ToString) = projectGuid
-            dr(Schema.ImportFieldAssoc.Fields.FLD_NAME_REPLACE.ToString) = external_src_data_table.Rows(0)(dc)
-            dr(Schema.ImportFieldAssoc.Fields.FLD_NAME.ToString) = dc.ColumnName
+            dr(Schema.ImportFieldAssoc.Fields.ImportProjGUID.ToString) = projectGuid
+            dr(Schema.ImportFieldAssoc.Fields.SrcField.ToString) = external_src_data_table.Rows(0)(dc)
+            dr(Schema.ImportFieldAssoc.Fields.DestField.ToString) = dc.ColumnName
             ' The default-values table is built from the same Tables(0) as the association table,
             ' so each association column has a same-named default column.
             dr(Schema.ImportFieldAssoc.Fields.DefaultValue.ToString) = CType(Me.amcDefaultValues.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0).Item(dc.ColumnName)
@@ -573,9 +573,9 @@ Public Class Frm_ImportAssociationDetails
             For Each dc As DataColumn In external_src_data_table.Columns
                 Dim dr As DataRow = dsDependency.Tables(0).NewRow
                 dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.GUID.ToString) = System.Guid.NewGuid
-                dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.GUID_IMPORT_PROJECT.ToString) = projectGuid
-                dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.FLD_NAME_REPLACE.ToString) = external_src_data_table.Rows(0)(dc)
-                dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.FLD_NAME.ToString) = dc.ColumnName
+                dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.ImportProjGUID.ToString) = projectGuid
+                dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.SrcField.ToString) = external_src_data_table.Rows(0)(dc)
+                dr(Unique.CAIRS.Common.Schema.ImportDependencyAssoc.Fields.DestField.ToString) = dc.ColumnName
                 dsDependency.Tables(0).Rows.Add(dr)
             Next
 
@@ -680,25 +680,25 @@ Public Class Frm_ImportAssociationDetails
     ''' </summary>
     Private Sub CrossConnectMode_SetRequiredField(Optional ByVal setCaption As Boolean = False)
         Dim dt As DataTable = Me.m_dtOriginal
-        If Me.amcDependency.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).ToString = Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString() Then
-            dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).AllowDBNull = False
-            dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).AllowDBNull = True
+        If Me.amcDependency.DisplayTable.Rows(0)(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).ToString = Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString() Then
+            dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).AllowDBNull = False
+            dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).AllowDBNull = True
             If setCaption Then
-                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption + " *"
-                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption + " *"
+                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption + " *"
+                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption + " *"
 
-                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption
-                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption
+                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption
+                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption
             End If
         Else
-            dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).AllowDBNull = False
-            dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).AllowDBNull = True
+            dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).AllowDBNull = False
+            dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).AllowDBNull = True
             If setCaption Then
-                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption + " *"
-                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.FROM_LOC_IDENTIFIER.ToString()).Caption + " *"
+                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption + " *"
+                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Alternate_Location.ToString()).Caption + " *"
 
-                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption
-                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.PTLOC.ToString()).Caption
+                Me.amcDefaultValues.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption
+                Me.amcDetails.DisplayTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption = dt.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.SegmentGUID.ToString()).Caption
             End If
         End If
         ' Only the local reference is cleared; the changes to m_dtOriginal remain.

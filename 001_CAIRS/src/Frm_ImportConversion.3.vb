@@ -1,3 +1,4 @@
+Imports ModelStateNames = Unique.CoreBase.DataModelKey.Data
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Data.SqlClient
@@ -142,7 +143,7 @@ Partial Public Class Frm_ImportConversion
         Return Nothing
     End Function
     Private Function LookupDependency(ByVal hst As Hashtable, ByVal col As String, ByVal FilterHashtableKey As String, Optional ByRef status As Object = Nothing, Optional ByVal LookupValue As String = "") As Object
-        Dim lstr_ACtionPull As String = CType(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.ModelState.HashTable(ModelStateNames.DataSet), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataAction.ToString), String)
+        Dim lstr_ACtionPull As String = CType(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.ModelState.HashTable(ModelStateNames.DataSet), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString), String)
 
         Dim hashDependencyLookup As Hashtable = GetDependencyLookupDTDV(lstr_ACtionPull, col, FilterHashtableKey, hst)
         Dim dtDependencyLookup As DataTable = CType(hashDependencyLookup(DEPENDENCY_LOOKUP_DATATABLE), DataTable)
@@ -248,7 +249,7 @@ Partial Public Class Frm_ImportConversion
     Private Function GetDependencyFieldTextInfo(ByVal col As String) As String
         Dim strDependencyTextInfo As String = CStr(m_hstDepTxtInfo(col))
         If strDependencyTextInfo Is Nothing Then
-            Dim strAction As String = DirectCast(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState(ModelStateNames.DataSet), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataAction.ToString).ToString
+            Dim strAction As String = DirectCast(CType(Me.MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState(ModelStateNames.DataSet), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString
             Dim arrFields As String() = ImportDependencyDefinition.GetQuery_Fields(col)
 
             For Each strField As String In arrFields
@@ -422,9 +423,9 @@ Partial Public Class Frm_ImportConversion
 
     Private Function GetSourceDataTable() As DataTable
         Dim ds As DataSet = CType(CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet)
-        Dim strConnection As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataConnectionString.ToString).ToString
-        Dim strQuery As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataQuery.ToString).ToString
-        Dim strAction As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataAction.ToString).ToString
+        Dim strConnection As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ConnString.ToString).ToString
+        Dim strQuery As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Query.ToString).ToString
+        Dim strAction As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString
 
         Dim dbHelper As New ClientDB.ClientDBHelper(strConnection)
         dbHelper.OpenConnection()
@@ -452,7 +453,7 @@ Partial Public Class Frm_ImportConversion
 
         m_DetailedLookupErrorHelper = Nothing
 
-        If CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataAction.ToString).ToString = "Organization" Then
+        If CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString = "Organization" Then
             m_dsOrganizationTree = CType(CType(MdiParent, Frm_ImportMain).FrmAssociation.amcDefaultValues.ModelState.HashTable("OrganizationTree_Dataset"), DataSet)
             ' Comparisons within the organization tree dataset become case sensitive.
             If m_dsOrganizationTree IsNot Nothing Then m_dsOrganizationTree.CaseSensitive = True
@@ -461,7 +462,7 @@ Partial Public Class Frm_ImportConversion
         ' Lookup caches from a previous build are dropped before the worker starts.
         ReclaimMemory(True)
 
-        m_ActionKey = CType(CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataAction.ToString).ToString
+        m_ActionKey = CType(CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString
 
         m_progressChangedInit = True
         m_prevProgressIndex = 0
@@ -501,8 +502,8 @@ Partial Public Class Frm_ImportConversion
         Dim drAssoc As DataRow = m_dtAssoc.Rows(0)
 
         drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID))
-        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.AssetGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.AssetKey))
-        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.ComponentGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.ComponentKey))
+        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.SetMainGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.SetNumber))
+        drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.CircuitGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.CircuitName))
         drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID)) = drAssoc(woComponent.Fn(ImportExternalDataViews.WorkOrderComponent.Fields.WorkOrderGUID))
     End Sub
 
@@ -531,9 +532,9 @@ Partial Public Class Frm_ImportConversion
 
         Try
             Dim ds As DataSet = CType(CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet)
-            Dim strConnection As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataConnectionString.ToString).ToString
-            Dim strQuery As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataQuery.ToString).ToString
-            Dim strAction As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ExternalDataAction.ToString).ToString
+            Dim strConnection As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ConnString.ToString).ToString
+            Dim strQuery As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Query.ToString).ToString
+            Dim strAction As String = ds.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString
 
             m_noofWarning = 0
 

@@ -1,3 +1,4 @@
+Imports HashTableKeys = Unique.CoreBase.DataModelKey.Data
 Imports Unique.CAIRS.Common
 Imports Unique.Cairs.APIBase
 Imports Unique.Cairs
@@ -227,10 +228,10 @@ Partial Public Class Frm_ImportConversion
             m_hstDependencyLookupRetrieveAllFlag = New Hashtable
             'use key import.buildconversion.lookupretrievecountall.importdependency
             For Each drLookupCount As DataRow In sourceValRowCount
-                Dim strImportDependency As String = drLookupCount(Common.StateItems.ImportExternalData.DependencyCountTable.ImportDependency.ToString).ToString
+                Dim strImportDependency As String = drLookupCount(Common.StateItems.ImportExternalData.DependencyCountTable.Field.ToString).ToString
                 ' Dependencies flagged CountAll are only recorded here and add no sort
                 ' columns.
-                If CType(drLookupCount(Common.StateItems.ImportExternalData.DependencyCountTable.CountAll.ToString), Boolean) Then
+                If CType(drLookupCount(Common.StateItems.ImportExternalData.DependencyCountTable.Serializable.ToString), Boolean) Then
                     m_hstDependencyLookupRetrieveAllFlag(strImportDependency) = True
                 Else
                     If m_dtAssoc.Columns.Contains(strImportDependency) AndAlso

@@ -188,19 +188,19 @@ Partial Public Class Frm_ImportConversion
         Dim drLogMain As DataRow = _dtLogMain.NewRow
         With drLogMain
             ' One log GUID per import run, shared by every record's log row.
-            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_IMPORT_LOG_MAIN_GUID.ToString) = Me.m_ImportLogMainGUID
+            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.GUID.ToString) = Me.m_ImportLogMainGUID
             ' The log stores the delete action key of the project's action.
-            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_ACTION_KEY.ToString) = ImportActions.ActionProperty(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_ACTION_KEY.ToString).ToString).DeleteActionKey
+            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.DeleteAction.ToString) = ImportActions.ActionProperty(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString).DeleteActionKey
 
-            If CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_COMMENTS.ToString).ToString() <> "" Then
-                .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_LOG_COMMENTS.ToString) = CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_COMMENTS.ToString).ToString & vbCrLf
+            If CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Description.ToString).ToString() <> "" Then
+                .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.Description.ToString) = CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Description.ToString).ToString & vbCrLf
             Else
-                .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_LOG_COMMENTS.ToString) = ""
+                .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.Description.ToString) = ""
             End If
 
-            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_LOG_COMMENTS.ToString) = .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_LOG_COMMENTS.ToString).ToString _
-            & "(Project: " & CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_DESCRIPTOR.ToString).ToString & ")" & vbCrLf & "(Action: " & CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_ACTION_KEY.ToString).ToString & ")"
-            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.LOG_MAIN_LOG_DESCRIPTOR.ToString) = CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_PROFILE.ToString).ToString
+            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.Description.ToString) = .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.Description.ToString).ToString _
+            & "(Project: " & CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.ProjectName.ToString).ToString & ")" & vbCrLf & "(Action: " & CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString & ")"
+            .Item(Unique.CAIRS.Common.Schema.ImportLogMain.Fields.ImportProjectGUID.ToString) = CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.ImportProject.Fields.GUID.ToString).ToString
 
         End With
         _dtLogMain.Rows.Add(drLogMain)
@@ -259,21 +259,21 @@ Partial Public Class Frm_ImportConversion
         ' Foreign keys are linked after the GUIDs are regenerated and the mapped values are
         ' copied, so they point at this record's rows.
         beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_SetMain_GUID.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.SetMain_GUID.ToString)
-        beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_SetButton_GUID.ToString) = beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_GUID.ToString)
-        beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_DirectoryLineProperties_GUID.ToString) = beginModelStateDS.Tables("DirectoryLineProperties").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.DirectoryLineProperties_GUID.ToString)
+        beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.SetButtonGUID.ToString) = beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_GUID.ToString)
+        beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID.ToString) = beginModelStateDS.Tables("DirectoryLineProperties").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.GUID.ToString)
 
         'Was getting exception for HuntGroup so placed a check to eliminate any such exception.
-        If beginModelStateDS.Tables("SwitchHuntGroupMember") IsNot Nothing AndAlso Not beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SwitchHuntGroupMember_Type.ToString) Is DBNull.Value Then
-            Dim HuntType As Integer = CInt(beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SwitchHuntGroupMember_Type.ToString))
+        If beginModelStateDS.Tables("SwitchHuntGroupMember") IsNot Nothing AndAlso Not beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Type.ToString) Is DBNull.Value Then
+            Dim HuntType As Integer = CInt(beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Type.ToString))
             If HuntType = 1 Then    'In case of HuntGroup
-                beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.SwitchHuntGroup_SetMain_GUID.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.SetMain_USOC.ToString)
-                beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.SwitchHuntGroup_CentralOfficeDirectoryLine_GUID.ToString) = beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_GUID.ToString)
-                beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SwitchHuntGroupMember_SwitchHuntGroup_GUID.ToString) = beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.SwitchHuntGroup_GUID.ToString)
+                beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.SetMain_USOC.ToString)
+                beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.DirectoryLineGUID.ToString) = beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID.ToString)
+                beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString) = beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.GUID.ToString)
             End If
 
             ' The member's access line is set for every non-null member type, not only for hunt
             ' type 1.
-            beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SwitchHuntGroupMember_AccessDirectoryLine_GUID.ToString) = beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_GUID.ToString)
+            beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.Member.ToString) = beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID.ToString)
         End If
 
         'Empty GUID values are changed to NULL. Ticket# 23911
@@ -291,7 +291,7 @@ Partial Public Class Frm_ImportConversion
         Next
 
         modSt.HashTable("DataSet") = beginModelStateDS
-        modSt.HashTable("PrimaryBilledName") = ReverseLookupDDL(beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_Switch_GUID.ToString), Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLine_Switch_GUID.ToString)
+        modSt.HashTable("PrimaryBilledName") = ReverseLookupDDL(beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineTransSwitchGUID.ToString), Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirectoryLineTransSwitchGUID.ToString)
 
         modSt.HashTable("BilledAssignment_GUID") = System.Guid.NewGuid
         modSt.HashTable("AssignmentGUID") = System.Guid.NewGuid
@@ -346,9 +346,9 @@ Partial Public Class Frm_ImportConversion
 
         Dim newBADR As DataRow = newBAModelState.Tables(Unique.CAIRS.Common.Schema.BillingAccount.TblName).NewRow
         For Each dc As DataColumn In newBAModelState.Tables(Unique.CAIRS.Common.Schema.BillingAccount.TblName).Columns
-            If dc.ColumnName = Unique.CAIRS.Common.Schema.BillingAccount.Fields.BilledAccount_GUID.ToString Then
+            If dc.ColumnName = Unique.CAIRS.Common.Schema.BillingAccount.Fields.GUID.ToString Then
                 newBADR(dc) = Guid.NewGuid()
-            ElseIf dc.ColumnName = Unique.CAIRS.Common.Schema.BillingAccount.Fields.BilledAccount_BAAddress_GUID.ToString Then
+            ElseIf dc.ColumnName = Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAddressGUID.ToString Then
                 ' The billing account points at the address just queued in the batch.
                 newBADR(dc) = newBAAddressDR(Unique.CAIRS.Common.Schema.Address.Fields.Address_GUID.ToString)
             Else
@@ -415,7 +415,7 @@ Partial Public Class Frm_ImportConversion
         m_progressChangedInit = True
 
         ' The project's action key picks the handler. Only "Organization" has its own handler.
-        Select Case CType(CType(Me.MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0).Item(Unique.CAIRS.Common.Schema.ImportProject.Fields.PROJ_ACTION_KEY.ToString).ToString
+        Select Case CType(CType(Me.MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0).Item(Unique.CAIRS.Common.Schema.ImportProject.Fields.Action.ToString).ToString
             Case "Organization"
                 ImportHandler_Organization()
             Case Else

@@ -25,7 +25,7 @@ Partial Public Class Frm_ImportConversion
     'This is a generic function that should handle most of the flat conversion objects
     Private Sub ImportHandler_Default()
         ' The save action comes from the first row of the project DataSet's ObjectName.
-        Dim SaveAction As String = ImportActions.ActionProperty(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(ImportProject.Fields.ObjectName.ToString).ToString()).SaveActionKey
+        Dim SaveAction As String = ImportActions.ActionProperty(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(ImportProject.Fields.Action.ToString).ToString()).SaveActionKey
 
         Dim ms As New ModelState("Maintenance.PerformMultipleActions")
         ms.HashTable("ThrowErrorForAllActions") = True
@@ -273,7 +273,7 @@ Partial Public Class Frm_ImportConversion
 
                 'Create new Model state
                 modelStateDataSet.Tables.Remove("ConsolidatedTable")
-                Dim dms As New ModelState(ImportActions.ActionProperty(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(ImportProject.Fields.ObjectName.ToString).ToString()).SaveActionKey)
+                Dim dms As New ModelState(ImportActions.ActionProperty(CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(ImportProject.Fields.Action.ToString).ToString()).SaveActionKey)
 
                 If m_dtDefault.Rows(0)("OrganizationGUID") IsNot DBNull.Value AndAlso CType(m_dtDefault.Rows(0)("OrganizationGUID"), Guid) <> Guid.Empty Then
                     If (modelStateDataSet.Tables("OrgData").Rows(0)(OrgData.Fields.ParentId.ToString) Is DBNull.Value) Then
@@ -336,7 +336,7 @@ Partial Public Class Frm_ImportConversion
 #Region "Import Handler default post processing"
     Private Sub Import_PostProcess(ByVal isError As Boolean)
 
-        Dim moduleType As String = CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(ImportProject.Fields.ObjectName.ToString).ToString()
+        Dim moduleType As String = CType(CType(MdiParent, Frm_ImportMain).FrmDetails.amcDetails.ModelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0)(ImportProject.Fields.Action.ToString).ToString()
 
         Select Case moduleType
             Case "BillingAccount"

@@ -315,7 +315,7 @@ Partial Public Class Frm_ImportConversion
         ExportSQL_DefaultRecordHandler_Insert(p_drRecord, Unique.CAIRS.Common.Schema.Helpers.Utility.GetDataTableFromSchema(New CrossConnect, False, False), p_hstValuePair, p_StreamInsert)
         ' A CrossJack insert is written only when floor, unit and side are all present. Its link
         ' column is set in the shared hashtable to this row's GUID.
-        If (Not p_drRecord(View.Connectivity.Fields.ClcCrossFloor.ToString) Is DBNull.Value AndAlso Not p_drRecord(View.Connectivity.Fields.ClcCrossUnit.ToString) Is DBNull.Value AndAlso Not p_drRecord(View.Connectivity.Fields.ClcCrossSide.ToString) Is DBNull.Value) Then
+        If (Not p_drRecord(View.Connectivity.Fields.Floor.ToString) Is DBNull.Value AndAlso Not p_drRecord(View.Connectivity.Fields.Room.ToString) Is DBNull.Value AndAlso Not p_drRecord(View.Connectivity.Fields.Jack.ToString) Is DBNull.Value) Then
             p_hstValuePair(CrossJack.Fields.LinkToCrossConnect.ToString) = p_drRecord("GUID")
             ExportSQL_DefaultRecordHandler_Insert(p_drRecord, Unique.CAIRS.Common.Schema.Helpers.Utility.GetDataTableFromSchema(New CrossJack, False, False), p_hstValuePair, p_StreamInsert)
         End If

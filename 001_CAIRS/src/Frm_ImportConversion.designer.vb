@@ -683,6 +683,11 @@ Partial Class Frm_ImportConversion
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1326, 585)
+        Me.stbFormStatus = New Infragistics.Win.UltraWinStatusBar.UltraStatusBar()
+        Me.stbFormStatus.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.stbFormStatus.Name = "stbFormStatus"
+        Me.stbFormStatus.Visible = False
+        Me.Controls.Add(Me.stbFormStatus)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Name = "Frm_ImportConversion"
         Me.Text = "Frm_ImportSourceDataDetails"

@@ -88,6 +88,8 @@ Partial Public Class Frm_ImportConversion
     ''' </summary>
     Friend WithEvents bgwBuildConversion As System.ComponentModel.BackgroundWorker
     Friend WithEvents pnlProgress As System.Windows.Forms.Panel
+    ''' <summary>The status line under the grids: progress and the conversion and import results.</summary>
+    Friend WithEvents stbFormStatus As Infragistics.Win.UltraWinStatusBar.UltraStatusBar
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents btnPauseResume As System.Windows.Forms.Button
     Friend WithEvents btnRebuild As System.Windows.Forms.Button

@@ -135,7 +135,7 @@ Public Class Frm_ImportMain
             ' Assumes the details form's model state holds a DataSet whose first table has at
             ' least one row. If the DataSet or that row is missing, this throws instead of
             ' returning an empty key.
-            Return StringManip.ObjectToCStr(CType(FrmDetailsValueInModelState("DataSet"), System.Data.DataSet).Tables(0).Rows(0)(Common.Schema.ImportProject.Fields.ActionType.ToString()))
+            Return StringManip.ObjectToCStr(CType(FrmDetailsValueInModelState("DataSet"), System.Data.DataSet).Tables(0).Rows(0)(Common.Schema.ImportProject.Fields.Action.ToString()))
         End Get
     End Property
 
@@ -273,7 +273,7 @@ Public Class Frm_ImportMain
             With m_InsertBeginModelState
                 .HashTable.Add("ImportExternalData.IsCaller", True)
                 .HashTable.Add("ImportExternalData.CallerIsImportScreen", True)
-                .HashTable.Add("ImportExternalData.ActionType", CType(FrmDetailsValueInModelState("DataSet"), System.Data.DataSet).Tables.Item(0).Rows.Item(0).Item(Common.Schema.ImportProject.Fields.ActionType.ToString()))
+                .HashTable.Add("ImportExternalData.ActionType", CType(FrmDetailsValueInModelState("DataSet"), System.Data.DataSet).Tables.Item(0).Rows.Item(0).Item(Common.Schema.ImportProject.Fields.Action.ToString()))
                 .HashTable.Add("CustomDropDown", True)
 
                 Select Case p_setAction

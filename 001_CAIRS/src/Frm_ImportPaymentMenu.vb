@@ -91,9 +91,9 @@ Public Class Frm_ImportPaymentMenu
         Dim filter = New Unique.Utilities.Search.Group
 
 
-        filter.AddItemToSearch(New Search.Item(ImportProject.Fields.TableName.ToString(),
-                                             Search.Operator.Equal,
-                                             Unique.CAIRS.Common.Schema.BillingAccountFunding.TableName))
+        filter.AddItemToSearch(New Search.SearchItem(ImportProject.Fields.Action.ToString(),
+                                             Search.Operative.Equal,
+                                             Unique.CAIRS.Common.Schema.BillingAccountFunding.TblName))
 
         ' The filter goes into the model before the base call, so it is already present when the
         ' grid is initialised and loaded.

@@ -31,8 +31,8 @@ Public Class Frm_ImportSourceDataDetails
             ' This needs an FrmGenericEditMain parent and at least one row in the first table.
             ' Otherwise the exception is reported below and False is returned.
             Dim DS As DataSet = CType(CType(MdiParent, FrmGenericEditMain).FrmDetailsValueInModelState("DataSet"), DataSet)
-            m_strConn = DS.Tables(0).Rows(0)(Schema.ImportProject.Fields.xml_ImportDBPath.ToString).ToString()
-            m_strQuery = DS.Tables(0).Rows(0)(Schema.ImportProject.Fields.xml_Query.ToString).ToString()
+            m_strConn = DS.Tables(0).Rows(0)(Schema.ImportProject.Fields.ConnString.ToString).ToString()
+            m_strQuery = DS.Tables(0).Rows(0)(Schema.ImportProject.Fields.Query.ToString).ToString()
 
             Dim objClientDB As New ClientDB.ClientDBHelper(m_strConn)
             objClientDB.OpenConnection()

@@ -143,7 +143,7 @@ Public Class Frm_RecurrenceMain
             Dim dayOptionVal As Byte = dsRecurrence.Tables(sd.TableName).Rows(0).Item(sd.Fn(SwitchSyncDaily.Fields.DayOption))
             If dayOptionVal = 0 Then
                 frm_daily.RadioButton1.Checked = True
-                frm_daily.TextBox1.Text = dsRecurrence.Tables(sd.TableName).Rows(0).Item(sd.Fn(SwitchSyncDaily.Fields.EveryDays))
+                frm_daily.TextBox1.Text = dsRecurrence.Tables(sd.TableName).Rows(0).Item(sd.Fn(SwitchSyncDaily.Fields.NumberOfDays))
             ElseIf dayOptionVal = 1 Then
                 frm_daily.RadioButton2.Checked = True
             End If
@@ -154,7 +154,7 @@ Public Class Frm_RecurrenceMain
             Panel_Monthly.Visible = False
             Panel_Yearly.Visible = False
             Dim sw As New SwitchSyncWeekly
-            frm_Weekly.TextBox1.Text = dsRecurrence.Tables(sw.TableName).Rows(0).Item(sw.Fn(SwitchSyncWeekly.Fields.EveryWeeks))
+            frm_Weekly.TextBox1.Text = dsRecurrence.Tables(sw.TableName).Rows(0).Item(sw.Fn(SwitchSyncWeekly.Fields.NumberOfWeeks))
             frm_Weekly.CheckBox1.Checked = dsRecurrence.Tables(sw.TableName).Rows(0).Item(sw.Fn(SwitchSyncWeekly.Fields.Sunday))
             frm_Weekly.CheckBox2.Checked = dsRecurrence.Tables(sw.TableName).Rows(0).Item(sw.Fn(SwitchSyncWeekly.Fields.Monday))
             frm_Weekly.CheckBox3.Checked = dsRecurrence.Tables(sw.TableName).Rows(0).Item(sw.Fn(SwitchSyncWeekly.Fields.Tuesday))
@@ -174,8 +174,8 @@ Public Class Frm_RecurrenceMain
             Dim monthOptionVal As Byte = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.MonthOption))
             If monthOptionVal = 0 Then
                 frm_Monthly.RadioButton1.Checked = True
-                frm_Monthly.TextBox1.Text = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.Day))
-                frm_Monthly.TextBox2.Text = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.Months))
+                frm_Monthly.TextBox1.Text = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.DayOfTheMonth))
+                frm_Monthly.TextBox2.Text = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.EveryMonthsOnDayOfTheMonth))
             ElseIf monthOptionVal = 1 Then
                 frm_Monthly.RadioButton2.Checked = True
                 Dim nthWeekDayByte As Byte = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.NthWeekDay))
@@ -228,7 +228,7 @@ Public Class Frm_RecurrenceMain
                     Case Else
                 End Select
                 frm_Monthly.ComboBox2.Text = dayOfTheWeekVal
-                frm_Monthly.TextBox3.Text = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.MonthText))
+                frm_Monthly.TextBox3.Text = dsRecurrence.Tables(sm.TableName).Rows(0).Item(sm.Fn(SwitchSyncMonthly.Fields.EveryMonthsOnNthDayOfSomeMonth))
             End If
         ElseIf recurrencePattern = "Yearly" Then
             RadioButton4.Checked = True
@@ -242,7 +242,7 @@ Public Class Frm_RecurrenceMain
             Dim yearlyOptionVal As Byte = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.YearOption))
             If yearlyOptionVal = 0 Then
                 frm_Yearly.RadioButton1.Checked = True
-                Dim monthOfEveryVal As Byte = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery))
+                Dim monthOfEveryVal As Byte = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption))
                 Dim monthOfEveryText As String = "MonthOfEveryOption!"
 
                 ' Month codes are zero-based: 0 is January and 11 is December, so a stored 8 shows
@@ -275,7 +275,7 @@ Public Class Frm_RecurrenceMain
                     Case Else
                 End Select
                 frm_Yearly.ComboBox1.Text = monthOfEveryText
-                frm_Yearly.TextBox1.Text = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.DayOfMonth))
+                frm_Yearly.TextBox1.Text = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.DayOfTheMonth))
             ElseIf yearlyOptionVal = 1 Then
                 frm_Yearly.RadioButton2.Checked = True
 
@@ -329,7 +329,7 @@ Public Class Frm_RecurrenceMain
                 End Select
                 frm_Yearly.ComboBox3.Text = dayOfTheWeekText
 
-                Dim monthOfNthWeekVal As Byte = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay))
+                Dim monthOfNthWeekVal As Byte = dsRecurrence.Tables(sy.TableName).Rows(0).Item(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption))
                 Dim monthOfNthWeekText As String = "MonthOfNthWeekDayOption!"
 
                 ' Zero-based month codes again: 0 is January and 11 is December.
@@ -382,10 +382,10 @@ Public Class Frm_RecurrenceMain
             RadioButton5.Checked = True
         ElseIf endDateVal = 1 Then
             RadioButton6.Checked = True
-            TextBox1.Text = dsRecurrence.Tables(srm.TableName).Rows(0).Item(srm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateContent))
+            TextBox1.Text = dsRecurrence.Tables(srm.TableName).Rows(0).Item(srm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateValue))
         ElseIf endDateVal = 2 Then
             RadioButton7.Checked = True
-            DateTimePicker2.Text = dsRecurrence.Tables(srm.TableName).Rows(0).Item(srm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateContent))
+            DateTimePicker2.Text = dsRecurrence.Tables(srm.TableName).Rows(0).Item(srm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateValue))
         End If
 
     End Sub
@@ -789,7 +789,7 @@ Public Class Frm_RecurrenceMain
         ' this value, not through any key loaded earlier.
         recurrenceMainGUID = Guid.NewGuid()
 
-        smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.SwitchSyncRecurrenceMainGUID)) = recurrenceMainGUID
+        smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.GUID)) = recurrenceMainGUID
 
         smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.StartTime)) = ComboBox1.Text
 
@@ -802,14 +802,14 @@ Public Class Frm_RecurrenceMain
         ' stores DBNull content so no earlier count or date survives.
         If RadioButton5.Checked = True Then
             smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateType)) = SwitchSyncRecurrenceMain.EndDateType.NoEndDate
-            smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateContent)) = DBNull.Value
+            smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateValue)) = DBNull.Value
         ElseIf RadioButton6.Checked = True Then
             smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateType)) = SwitchSyncRecurrenceMain.EndDateType.EndAfterOccurrences
             ' The count is stored as the raw text already checked to be at least 1.
-            smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateContent)) = TextBox1.Text
+            smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateValue)) = TextBox1.Text
         ElseIf RadioButton7.Checked = True Then
             smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateType)) = SwitchSyncRecurrenceMain.EndDateType.EndByDate
-            smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateContent)) = DateTimePicker2.Text
+            smRow(sm.Fn(SwitchSyncRecurrenceMain.Fields.EndDateValue)) = DateTimePicker2.Text
         End If
 
         ' Column 6 is set by position, not through Fn. The project GUID lands in the right column
@@ -856,18 +856,18 @@ Public Class Frm_RecurrenceMain
 
         '''''''''''''''''''' TABLE 2 DATA TRANSFER START ''''''''''''''''''''''''''''
 
-        sdRow(sd.Fn(SwitchSyncDaily.Fields.SwitchSyncDailyGUID)) = Guid.NewGuid()
+        sdRow(sd.Fn(SwitchSyncDaily.Fields.GUID)) = Guid.NewGuid()
 
-        sdRow(sd.Fn(SwitchSyncDaily.Fields.SwitchSyncRecurrenceMainGUID)) = recurrenceMainGUID
+        sdRow(sd.Fn(SwitchSyncDaily.Fields.RequestMainGUID)) = recurrenceMainGUID
 
         ' Only the chosen option's columns are filled, and the other is set to DBNull, so the row
         ' never mixes both options.
         If frm_daily.RadioButton1.Checked Then
             sdRow(sd.Fn(SwitchSyncDaily.Fields.DayOption)) = SwitchSyncDaily.DayOption.EveryX_Days
-            sdRow(sd.Fn(SwitchSyncDaily.Fields.EveryDays)) = frm_daily.TextBox1.Text
+            sdRow(sd.Fn(SwitchSyncDaily.Fields.NumberOfDays)) = frm_daily.TextBox1.Text
         ElseIf frm_daily.RadioButton2.Checked Then
             sdRow(sd.Fn(SwitchSyncDaily.Fields.DayOption)) = SwitchSyncDaily.DayOption.EveryWeekDay
-            sdRow(sd.Fn(SwitchSyncDaily.Fields.EveryDays)) = DBNull.Value
+            sdRow(sd.Fn(SwitchSyncDaily.Fields.NumberOfDays)) = DBNull.Value
         End If
 
 
@@ -883,13 +883,13 @@ Public Class Frm_RecurrenceMain
         '''''''''''''''''''' TABLE 2 DATA TRANSFER START ''''''''''''''''''''''''''''
 
 
-        swRow(sw.Fn(SwitchSyncWeekly.Fields.SwitchSyncWeeklyGUID)) = Guid.NewGuid()
+        swRow(sw.Fn(SwitchSyncWeekly.Fields.GUID)) = Guid.NewGuid()
 
-        swRow(sw.Fn(SwitchSyncWeekly.Fields.SwitchSyncRecurrenceMainGUID)) = recurrenceMainGUID
+        swRow(sw.Fn(SwitchSyncWeekly.Fields.RequestMainGUID)) = recurrenceMainGUID
 
         ' EveryWeeks holds the validated text. CheckBox1 to CheckBox7 map to Sunday through
         ' Saturday, the same order PopulateFields uses to restore them.
-        swRow(sw.Fn(SwitchSyncWeekly.Fields.EveryWeeks)) = frm_Weekly.TextBox1.Text
+        swRow(sw.Fn(SwitchSyncWeekly.Fields.NumberOfWeeks)) = frm_Weekly.TextBox1.Text
 
         swRow(sw.Fn(SwitchSyncWeekly.Fields.Sunday)) = frm_Weekly.CheckBox1.Checked
 
@@ -916,9 +916,9 @@ Public Class Frm_RecurrenceMain
 
         '''''''''''''''''''' TABLE 2 DATA TRANSFER START ''''''''''''''''''''''''''''
 
-        smRow(sm.Fn(SwitchSyncMonthly.Fields.SwitchSyncMonthlyGUID)) = Guid.NewGuid()
+        smRow(sm.Fn(SwitchSyncMonthly.Fields.GUID)) = Guid.NewGuid()
 
-        smRow(sm.Fn(SwitchSyncMonthly.Fields.SwitchSyncRecurrenceMainGUID)) = recurrenceMainGUID
+        smRow(sm.Fn(SwitchSyncMonthly.Fields.RequestMainGUID)) = recurrenceMainGUID
 
         ' Option 0 fills Day and Months, and option 1 fills NthWeekDay, DayOfTheWeek and
         ' MonthText; the unused columns are DBNull. For example, "day 2 of every 3 months" stores
@@ -926,17 +926,17 @@ Public Class Frm_RecurrenceMain
         If frm_Monthly.RadioButton1.Checked Then
 
             smRow(sm.Fn(SwitchSyncMonthly.Fields.MonthOption)) = SwitchSyncMonthly.MonthOption.DayOfMonths
-            smRow(sm.Fn(SwitchSyncMonthly.Fields.Day)) = Convert.ToInt32(frm_Monthly.TextBox1.Text)
-            smRow(sm.Fn(SwitchSyncMonthly.Fields.Months)) = Convert.ToInt32(frm_Monthly.TextBox2.Text)
+            smRow(sm.Fn(SwitchSyncMonthly.Fields.DayOfTheMonth)) = Convert.ToInt32(frm_Monthly.TextBox1.Text)
+            smRow(sm.Fn(SwitchSyncMonthly.Fields.EveryMonthsOnDayOfTheMonth)) = Convert.ToInt32(frm_Monthly.TextBox2.Text)
             smRow(sm.Fn(SwitchSyncMonthly.Fields.NthWeekDay)) = DBNull.Value
             smRow(sm.Fn(SwitchSyncMonthly.Fields.DayOfTheWeek)) = DBNull.Value
-            smRow(sm.Fn(SwitchSyncMonthly.Fields.MonthText)) = DBNull.Value
+            smRow(sm.Fn(SwitchSyncMonthly.Fields.EveryMonthsOnNthDayOfSomeMonth)) = DBNull.Value
 
         ElseIf frm_Monthly.RadioButton2.Checked Then
 
             smRow(sm.Fn(SwitchSyncMonthly.Fields.MonthOption)) = SwitchSyncMonthly.MonthOption.NthWeekDay
-            smRow(sm.Fn(SwitchSyncMonthly.Fields.Day)) = DBNull.Value
-            smRow(sm.Fn(SwitchSyncMonthly.Fields.Months)) = DBNull.Value
+            smRow(sm.Fn(SwitchSyncMonthly.Fields.DayOfTheMonth)) = DBNull.Value
+            smRow(sm.Fn(SwitchSyncMonthly.Fields.EveryMonthsOnDayOfTheMonth)) = DBNull.Value
 
             ' The combo text is matched against enum member names. Text that matches none leaves
             ' the column at the new row's default.
@@ -976,7 +976,7 @@ Public Class Frm_RecurrenceMain
 
             ' MonthText holds the every-N-months interval for the nth-weekday option as an
             ' integer, for example 2 for every second month.
-            smRow(sm.Fn(SwitchSyncMonthly.Fields.MonthText)) = Convert.ToInt32(frm_Monthly.TextBox3.Text)
+            smRow(sm.Fn(SwitchSyncMonthly.Fields.EveryMonthsOnNthDayOfSomeMonth)) = Convert.ToInt32(frm_Monthly.TextBox3.Text)
 
 
         End If
@@ -992,9 +992,9 @@ Public Class Frm_RecurrenceMain
 
 
         '''''''''''''''''''' TABLE 2 DATA TRANSFER START ''''''''''''''''''''''''''''
-        syRow(sy.Fn(SwitchSyncYearly.Fields.SwitchSyncYearlyGUID)) = Guid.NewGuid()
+        syRow(sy.Fn(SwitchSyncYearly.Fields.GUID)) = Guid.NewGuid()
 
-        syRow(sy.Fn(SwitchSyncYearly.Fields.SwitchSyncRecurrenceMainGUID)) = recurrenceMainGUID
+        syRow(sy.Fn(SwitchSyncYearly.Fields.RequestMainGUID)) = recurrenceMainGUID
 
         ' Option 0 stores a month and day, so "every 15 March" gives MonthOfEvery March and
         ' DayOfMonth 15, with Nth, DayOfTheWeek and MonthOfNthWeekDay null. Option 1 fills those
@@ -1004,47 +1004,47 @@ Public Class Frm_RecurrenceMain
             syRow(sy.Fn(SwitchSyncYearly.Fields.YearOption)) = SwitchSyncYearly.YearOption.MonthOfEvery
 
             If frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.January.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.January
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.January
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.February.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.February
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.February
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.March.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.March
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.March
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.April.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.April
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.April
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.May.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.May
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.May
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.June.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.June
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.June
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.July.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.July
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.July
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.August.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.August
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.August
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.September.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.September
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.September
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.October.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.October
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.October
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.November.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.November
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.November
             ElseIf frm_Yearly.ComboBox1.Text = SwitchSyncYearly.MonthOfEveryOption.December.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = SwitchSyncYearly.MonthOfEveryOption.December
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = SwitchSyncYearly.MonthOfEveryOption.December
             End If
 
-            syRow(sy.Fn(SwitchSyncYearly.Fields.DayOfMonth)) = Convert.ToInt32(frm_Yearly.TextBox1.Text.ToString)
+            syRow(sy.Fn(SwitchSyncYearly.Fields.DayOfTheMonth)) = Convert.ToInt32(frm_Yearly.TextBox1.Text.ToString)
 
             syRow(sy.Fn(SwitchSyncYearly.Fields.Nth)) = DBNull.Value
 
             syRow(sy.Fn(SwitchSyncYearly.Fields.DayOfTheWeek)) = DBNull.Value
 
-            syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = DBNull.Value
+            syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = DBNull.Value
 
 
         ElseIf frm_Yearly.RadioButton2.Checked Then
 
             syRow(sy.Fn(SwitchSyncYearly.Fields.YearOption)) = SwitchSyncYearly.YearOption.NthDayOfMonthOfNthWeekDay
 
-            syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEvery)) = DBNull.Value
+            syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfEveryOption)) = DBNull.Value
 
-            syRow(sy.Fn(SwitchSyncYearly.Fields.DayOfMonth)) = DBNull.Value
+            syRow(sy.Fn(SwitchSyncYearly.Fields.DayOfTheMonth)) = DBNull.Value
 
             If frm_Yearly.ComboBox2.Text = SwitchSyncYearly.Nth.First.ToString Then
                 syRow(sy.Fn(SwitchSyncYearly.Fields.Nth)) = SwitchSyncYearly.Nth.First
@@ -1081,29 +1081,29 @@ Public Class Frm_RecurrenceMain
             End If
 
             If frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.January.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.January
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.January
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.February.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.February
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.February
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.March.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.March
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.March
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.April.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.April
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.April
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.May.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.May
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.May
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.June.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.June
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.June
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.July.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.July
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.July
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.August.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.August
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.August
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.September.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.September
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.September
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.October.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.October
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.October
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.November.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.November
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.November
             ElseIf frm_Yearly.ComboBox4.Text = SwitchSyncYearly.MonthOfNthWeekDayOption.December.ToString Then
-                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDay)) = SwitchSyncYearly.MonthOfNthWeekDayOption.December
+                syRow(sy.Fn(SwitchSyncYearly.Fields.MonthOfNthWeekDayOption)) = SwitchSyncYearly.MonthOfNthWeekDayOption.December
             End If
 
         End If

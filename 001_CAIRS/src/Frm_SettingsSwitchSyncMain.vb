@@ -73,24 +73,24 @@ Public Class Frm_SettingsSwitchSyncMain
     ''' item of the out-of-sync list just shown. With no argument, nothing is re-enabled.
     ''' </summary>
     Private Sub EnableImportAllActions(Optional ByVal SingleItemToEnable As String = "")
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomGroup.SyncLogs, False, CustomKeys.SwitchSyncLog, CustomKeys.ImportLog)
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomKeys.PortOutOfSync, False, CustomKeys.ViewPort)
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomKeys.KeyFeatureOutOfSync, False, CustomKeys.ViewKeyFeature)
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomKeys.SetDeviceOutOfSync, False, CustomKeys.ViewSetDevice)
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomKeys.HuntGroupOutOfSync, False, CustomKeys.ViewHuntGroup)
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomGroup.SyncSchedule, False, CustomKeys.SyncRecurrence)
+        ToolHelper.EnableRibbonActionsByGroup(CustomGroup.SyncLogs, False, CustomKeys.SwitchSyncLog, CustomKeys.ImportLog)
+        ToolHelper.EnableRibbonActionsByGroup(CustomKeys.PortOutOfSync, False, CustomKeys.ViewPort)
+        ToolHelper.EnableRibbonActionsByGroup(CustomKeys.KeyFeatureOutOfSync, False, CustomKeys.ViewKeyFeature)
+        ToolHelper.EnableRibbonActionsByGroup(CustomKeys.SetDeviceOutOfSync, False, CustomKeys.ViewSetDevice)
+        ToolHelper.EnableRibbonActionsByGroup(CustomKeys.HuntGroupOutOfSync, False, CustomKeys.ViewHuntGroup)
+        ToolHelper.EnableRibbonActionsByGroup(CustomGroup.SyncSchedule, False, CustomKeys.SyncRecurrence)
 
         ' A string compares greater than "" whenever it is not empty. Keys that match none of the
         ' branches below leave everything disabled.
         If SingleItemToEnable > "" Then
             If SingleItemToEnable = CustomKeys.PortOutOfSync Then
-                EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, SingleItemToEnable, True, CustomKeys.ViewPort)
+                ToolHelper.EnableRibbonActionsByGroup(SingleItemToEnable, True, CustomKeys.ViewPort)
             ElseIf SingleItemToEnable = CustomKeys.KeyFeatureOutOfSync Then
-                EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, SingleItemToEnable, True, CustomKeys.ViewKeyFeature)
+                ToolHelper.EnableRibbonActionsByGroup(SingleItemToEnable, True, CustomKeys.ViewKeyFeature)
             ElseIf SingleItemToEnable = CustomKeys.SetDeviceOutOfSync Then
-                EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, SingleItemToEnable, True, CustomKeys.ViewSetDevice)
+                ToolHelper.EnableRibbonActionsByGroup(SingleItemToEnable, True, CustomKeys.ViewSetDevice)
             ElseIf SingleItemToEnable = CustomKeys.HuntGroupOutOfSync Then
-                EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, SingleItemToEnable, True, CustomKeys.ViewHuntGroup)
+                ToolHelper.EnableRibbonActionsByGroup(SingleItemToEnable, True, CustomKeys.ViewHuntGroup)
             End If
         End If
     End Sub
@@ -101,12 +101,12 @@ Public Class Frm_SettingsSwitchSyncMain
     ''' </summary>
     Public Sub EnableImportAllActions_Schedule(ByVal enableScheduleRemove As Boolean)
         If enableScheduleRemove Then
-            EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomGroup.SyncSchedule, True, CustomKeys.SyncSaveSchedule)
+            ToolHelper.EnableRibbonActionsByGroup(CustomGroup.SyncSchedule, True, CustomKeys.SyncSaveSchedule)
         Else
-            EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomGroup.SyncSchedule, False, CustomKeys.SyncRecurrence)
+            ToolHelper.EnableRibbonActionsByGroup(CustomGroup.SyncSchedule, False, CustomKeys.SyncRecurrence)
         End If
 
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomGroup.SyncSchedule, True, CustomKeys.SyncDeleteSchedule)
+        ToolHelper.EnableRibbonActionsByGroup(CustomGroup.SyncSchedule, True, CustomKeys.SyncDeleteSchedule)
     End Sub
 
     ''' <summary>
@@ -603,7 +603,7 @@ Public Class Frm_SettingsSwitchSyncMain
 
     Private Sub ShowSwitchSyncLog()
         ShowSyncResultsForm("SwitchSync.UPDATE.SWITCHSYNCLOG_EWSD", "Switch Sync Log", String.Empty, False)
-        EnableRibbonActionsByGroup(m_Toolbar.UltraToolbarsManager1, CustomGroup.SyncLogs, True)
+        ToolHelper.EnableRibbonActionsByGroup(CustomGroup.SyncLogs, True)
     End Sub
 
     ''' <summary>
@@ -643,7 +643,7 @@ Public Class Frm_SettingsSwitchSyncMain
             m_frmCustomDetails = Nothing
         End If
         Dim uaSet As New ControlUtilities.Generic.UniqueActionSet(listActionKey)
-        uaSet.Caption = caption
+        uaSet.CustomCaption = caption
         m_frmCustomDetails = New FrmSettingSwitchSyncDetails(uaSet, Me)
         m_frmCustomDetails.MdiParent = Me
         m_frmCustomDetails.AllowDoubleClickEdit = enableDoubleClickInForm
@@ -752,7 +752,7 @@ Public Class Frm_SettingsSwitchSyncMain
     Protected Overrides Sub ShowDetails(ByVal savePreference As Boolean)
         ShowSwitchSyncLog()
         doesSaveChangesPrompt = False ' Need to set after the first ShowSwitchSyncLog or does prompt for details which was a previous form
-        AfterShowDetails(savePreference)
+        ShowDetails_HighlightDefaultTool()
     End Sub
 
     ''' <summary>

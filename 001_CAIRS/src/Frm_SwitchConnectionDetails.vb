@@ -89,8 +89,8 @@ Public Class Frm_SwitchConnectionDetails
     ''' </summary>
     Private Sub ApplyMaskToFields()
         With amcConnection.TheGrid.DisplayLayout
-            .Bands(0).Columns(Common.Schema.SwitchConnection.Fields.PortNumber.ToString()).MaskInput = "99999"
-            .Bands(0).Columns(Common.Schema.SwitchConnection.Fields.PortNumber.ToString()).RegexPattern = "[0-9]{1,5}"
+            .Bands(0).Columns(Common.Schema.SwitchConnection.Fields.IP_Port.ToString()).MaskInput = "99999"
+            .Bands(0).Columns(Common.Schema.SwitchConnection.Fields.IP_Port.ToString()).RegexPattern = "[0-9]{1,5}"
         End With
     End Sub
 
@@ -150,7 +150,7 @@ Public Class Frm_SwitchConnectionDetails
         Dim activeColumnName As String = switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.Access_Code, False)
         Dim currCol As DataColumn = p_dataset.Tables(0).Columns(activeColumnName)
         Dim d As New Displays
-        d(currCol) = New AccessCodePopupForm(AddressOf SetAccessCode, p_dataset, actionKey, False, activeColumnName, Common.StateItems.EncryptedPassword.EncryptedType.AccessCode)
+        d(currCol) = New AccessCodePopupForm(AddressOf SetAccessCode, p_dataset, actionKey, False, activeColumnName, Common.StateItems.EncryptedPassword.EncryptedType.Switch)
 
 
         ' Row 0 only, because this form always edits a single row.
@@ -237,7 +237,7 @@ Public Class Frm_SwitchConnectionDetails
         For Each row As DataRow In m_allConnectionsDataset.Rows
             If Not (row.RowState = DataRowState.Deleted) Then
                 key = row(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchGUID, False)).ToString
-                currGuid = row(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.SwitchConnectionID, False)).ToString
+                currGuid = row(switchConSchema.Fn(Common.Schema.SwitchConnection.Fields.GUID, False)).ToString
                 If Not thisConGUID.ToString = currGuid Then
                     If keyAsInputted.Equals(key) Then
                         retVal = True

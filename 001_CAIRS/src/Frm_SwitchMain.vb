@@ -1471,8 +1471,8 @@ Public Class Frm_SwitchMain
     ''' </summary>
     Private Function ShowTheSwitchReport_GetActionKey(reportName As String) As String
         Select Case reportName
-            Case CustomKeys.SwitchReportPrefix & Unique.CAIRS.Common.SwitchReports.SwitchReportNames.Cisco_Sync.ToString : Return "CiscoSync.LIST"
-            Case CustomKeys.SwitchReportPrefix & Unique.CAIRS.Common.SwitchReports.SwitchReportNames.Cisco_Sync_Filtered.ToString : Return "CiscoSync.LIST.Unfiltered"
+            Case CustomKeys.SwitchReportPrefix & Unique.CAIRS.Common.SwitchReports.SwitchReportNames.Unified_Communications_Manager_Phone_List.ToString : Return "CiscoSync.LIST"
+            Case CustomKeys.SwitchReportPrefix & Unique.CAIRS.Common.SwitchReports.SwitchReportNames.Unified_Communications_Manager_Unfiltered_Phone_List.ToString : Return "CiscoSync.LIST.Unfiltered"
             Case Else : Return "SwitchReports.UPDATE.GET_REPORT_DATASET"
         End Select
     End Function

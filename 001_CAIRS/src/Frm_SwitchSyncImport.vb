@@ -328,7 +328,7 @@ Public Class Frm_SwitchSyncImport
 
             ' A null related hunt group GUID makes the switch side count as absent, which turns
             ' the button into Delete.
-            If m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0).Item(bs2HuntGroupTable.Fn(bs2HuntGroupTable.Fields.RelatedHuntGroupGUID, False)) Is System.DBNull.Value Then
+            If m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0).Item(bs2HuntGroupTable.Fn(bs2HuntGroupTable.Fields.DirHuntGroupGUID, False)) Is System.DBNull.Value Then
                 'Cairs has no hunt group and has no record
                 FoundSelectedRecordIndex = -1
             End If

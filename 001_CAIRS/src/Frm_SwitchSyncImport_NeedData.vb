@@ -214,7 +214,7 @@ Public Class Frm_SwitchSyncImport_NeedData
                 siteGuid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)), Guid)
                 buttonNumber = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Button_Number)), Integer)
                 switchGuid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID)), Guid)
-                cardType = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Card_Type)), Byte)
+                cardType = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.CardType)), Byte)
             Else
                 switchGuid = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.SwitchGUID, False)), Guid)
                 Dim setTypeGuid As Guid = CType(sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.SetTypeGUID, False)), Guid)
@@ -268,20 +268,20 @@ Public Class Frm_SwitchSyncImport_NeedData
                 End If
                 setDeviceDataRow = setDeviceDataTable.NewRow
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Guid)) = Guid.NewGuid
-                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Set_Device_Guid)) = setDeviceGuid
+                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SetDevice_GUID)) = setDeviceGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)) = siteGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SetTemplateGuid)) = settempGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Set_Type)) = sw2000SetType
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SwitchGUID)) = switchGuid
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Port_Name)) = portName
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Directory_Number)) = directoryNumber
-                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Primary_Dir_Line_Listing)) = primDirListingGuid
+                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.PrimaryDirectoryLineListingGUID)) = primDirListingGuid
                 If setMainGuid = Guid.Empty Then
-                    setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Set_Main_Guid)) = Guid.Empty
+                    setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SetMain_Guid)) = Guid.Empty
                 Else
-                    setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Set_Main_Guid)) = setMainGuid
+                    setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SetMain_Guid)) = setMainGuid
                 End If
-                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Card_Type)) = cardType
+                setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.CardType)) = cardType
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.Button_Number)) = buttonNumber
 
                 setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.In_Service_Date)) = sw2000SetDeviceDataRow(sw2000SetDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.In_Service_Date, False))
@@ -359,7 +359,7 @@ Public Class Frm_SwitchSyncImport_NeedData
             portDtlDataRow = portDtlDataTable.Rows(0)
             ' DBNull switch values are skipped so the existing CAIRS values stay.
             If Not sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.PortPhysSeq, False)) Is DBNull.Value Then
-                portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.PortPhysSeq, False))
+                portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortCID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.PortPhysSeq, False))
             End If
             If Not sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Grouping_Code, False)) Is DBNull.Value Then
                 portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GroupName, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Grouping_Code, False))
@@ -374,7 +374,7 @@ Public Class Frm_SwitchSyncImport_NeedData
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GUID, False)) = Guid.NewGuid
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortGroupGUID, False)) = portgroupGuid
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CardChanged, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Card_Changed, False))
-            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.PortPhysSeq, False))
+            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortCID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.PortPhysSeq, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GroupName, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_Port.Fields.Grouping_Code, False))
             ' New ports default to ModifyProvision with no override and the group start option
             ' off. Status and the group option are the cells the user can change.
@@ -424,7 +424,7 @@ Public Class Frm_SwitchSyncImport_NeedData
             ' rack. Switch_Relay_Rack always keeps the switch value.
             If manufactorerDataTable.Rows.Count > 0 Then
                 Dim manfDataRow As DataRow = manufactorerDataTable.Rows(0)
-                relayRackString = CType(manfDataRow(manufacturerView.Fn(FkmFeatureManufacturer.Fields.Manufacturer)), String)
+                relayRackString = CType(manfDataRow(manufacturerView.Fn(FkmFeatureManufacturer.Fields.ManufacturerName)), String)
             End If
             Dim sw2000switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.SwitchGUID, False)), Guid)
             portDtlDataRow = portDtlDataTable.NewRow
@@ -467,7 +467,7 @@ Public Class Frm_SwitchSyncImport_NeedData
         If portDtlDataTable.Rows.Count > 0 Then
             portDtlDataRow = portDtlDataTable.Rows(0)
             If Not sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False)) Is DBNull.Value Then
-                portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False))
+                portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortCID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False))
             End If
         Else
             Dim switchGuid As Guid = CType(sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.SwitchGUID, False)), Guid)
@@ -479,7 +479,7 @@ Public Class Frm_SwitchSyncImport_NeedData
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GUID, False)) = Guid.NewGuid
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortGroupGUID, False)) = portgroupGuid
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CardChanged, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.CARD_CHANGED, False))
-            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False))
+            portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.PortCID, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.Port_Name, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.GroupName, False)) = sw2000PortDataRow(sw2000PortTable.Fn(SwitchSync_CS2100_Port.Fields.GROUPING_CODE, False))
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.CircuitIDStatus, False)) = PortDetail.StartOption.ModifyProvision
             portDtlDataRow(portDtlTable.Fn(PortDetail.Fields.ApplyGroupStartOption, False)) = False
@@ -561,12 +561,12 @@ Public Class Frm_SwitchSyncImport_NeedData
                     Exit Sub
                 End If
                 If setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)) Is DBNull.Value Then
-                    sErr = siteTable.Fn(Global.Unique.CAIRS.Common.Schema.Site.Fields.Site_Name, False) & " must be selected. If no site exists in dropdown then Sites must be added to the Number Plan for this number under the System Admin Menu."
+                    sErr = siteTable.Fn(Global.Unique.CAIRS.Common.Schema.Site.Fields.Site, False) & " must be selected. If no site exists in dropdown then Sites must be added to the Number Plan for this number under the System Admin Menu."
                     Exit Sub
                 End If
                 Dim siteGuid As Guid = CType(setDeviceDataRow(setDeviceView.Fn(SwitchSyncNSetDeviceList.Fields.SiteGUID)), Guid)
                 If siteGuid = Guid.Empty Then
-                    sErr = siteTable.Fn(Global.Unique.CAIRS.Common.Schema.Site.Fields.Site_Name, False) & " must be selected. If no site exists in dropdown then Sites must be added to the Number Plan for this number under the System Admin Menu."
+                    sErr = siteTable.Fn(Global.Unique.CAIRS.Common.Schema.Site.Fields.Site, False) & " must be selected. If no site exists in dropdown then Sites must be added to the Number Plan for this number under the System Admin Menu."
                     Exit Sub
                 End If
                 Dim setDeviceTableDtr As DataTable = m_dsSwitchAndCairs.Tables(setDeviceTable.TableName)
@@ -586,14 +586,14 @@ Public Class Frm_SwitchSyncImport_NeedData
                     WinController.TransferControl(ms, Me, False)
                     Dim iNumAssigned As DataSync.IsNumAssigned = CType(ms.HashTable("IsAssigned"), DataSync.IsNumAssigned)
                     Dim sMsg As String = ""
-                    If iNumAssigned = DataSync.IsNumAssigned.NotInSwitch Then
+                    If iNumAssigned = DataSync.IsNumAssigned.NotInNumberPlan Then
                         'Dialing plan does not exist for Phase 1 directory number. SAVE_MANUAL_DEFINITION and build the number plan
                         sMsg = ("The number: " & sDn & ", does not exist in the dialing plan for this switch. Cannot import.")
                         result = DisplayMessage.ShowMessage(sMsg, MsgBoxStyle.Information, Nothing)
                         ' sErr is still empty here, so the Finally block closes the dialog after
                         ' this message and nothing is submitted.
                         Exit Sub
-                    ElseIf iNumAssigned = DataSync.IsNumAssigned.NotAssignedInCAIRS Then
+                    ElseIf iNumAssigned = DataSync.IsNumAssigned.NotAssigned Then
                         'If IsNumAssigned is false then set switch is found but not placed in CAIRS. Do not import this record...ask user if he wants to exit so that the main listed number can be assigned first.
                         sMsg = "The number: " & sDn & ", is not assigned anywhere in Cairs. Select 'Yes' to exit so the main listed number can be assigned first. Select 'No' if you want to create this button as the main instance of this number."
                         result = DisplayMessage.ShowMessage(sMsg, MsgBoxStyle.YesNo, Nothing)
@@ -652,7 +652,7 @@ Public Class Frm_SwitchSyncImport_NeedData
                 ElseIf groupNumber > 0 Then
                     Dim portTableDtr As DataTable = m_dsSwitchAndCairs.Tables(keyFeatureTable.TableName)
                     Dim portDataRow As DataRow = portTableDtr.Rows(0)
-                    portDataRow(keyFeatureTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.FkmImported, False)) = True
+                    portDataRow(keyFeatureTable.Fn(SwitchSync_EWSD_KeyFeature.Fields.Imported, False)) = True
                     Dim ms As New ModelState("SwitchSync.UPDATE.EWSDKEYFEATUREUPDATERECORD")
                     ms.HashTable("DataSet") = m_dsSwitchAndCairs
                     WinController.TransferControl(ms, Me, False)

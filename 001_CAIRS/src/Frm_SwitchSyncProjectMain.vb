@@ -122,7 +122,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
     Public Sub ShowRecurrenceMainForm()
         Dim uidSyncProject As Guid = Nothing
 
-        uidSyncProject = DefaultTo.Guid(CType(Me.FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString()),
+        uidSyncProject = GuidHelper.ObjectToGuid(CType(Me.FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString()),
                                         Nothing)
 
         Dim frmRecurMain As New Frm_RecurrenceMain(uidSyncProject)
@@ -182,14 +182,14 @@ Partial Public Class Frm_SwitchSyncProjectMain
 
             Dim dsScriptDropDowns As DataSet = DirectCast(ms.HashTable("DataSet"), DataSet)
             With AMC.DisplayData
-                Dim sName As String = Displays.DropDownTableName(Fields.SwitchScriptGUID.ToString)
+                Dim sName As String = Displays.DropDownTableName(Fields.ScriptGUID.ToString)
                 If .Tables.Contains(sName) Then
                     .Tables.Remove(sName)
                 End If
                 .Merge(dsScriptDropDowns)
                 Dim d As New Displays
                 d.SetExtendedProperties(dsScriptDropDowns, AMC.TheGrid, False, 0, False, Nothing, 0)
-                AMC.TheGrid.Rows(0).Cells(Fields.SwitchScriptGUID.ToString).Value = Guid.Empty
+                AMC.TheGrid.Rows(0).Cells(Fields.ScriptGUID.ToString).Value = Guid.Empty
             End With
             m_switchChanged = True
         ElseIf e.Cell.Column.Key = Fields.Action.ToString() Then
@@ -428,7 +428,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
                                                              SwitchScriptParameter.Fields.RestrictToSwitchAtInitializationDrivenByDataFilter.ToString(),
                                                              SwitchScriptParameter.Fields.RestrictToSwitchBasedOnArgFrom.ToString(),
                                                              SwitchScriptParameter.Fields.CreatedOn.ToString(),
-                                                             SwitchScriptParameter.Fields.SwitchScriptGUID.ToString()})
+                                                             SwitchScriptParameter.Fields.ScriptGUID.ToString()})
         Return frm
     End Function
 
@@ -596,7 +596,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
         Try
             Using ms = New ModelState("SwitchSyncLog.UPDATE.SyncStatus")
                 ms.HashTable.Add("GUID", dtoLastLog.GUID)
-                ms.HashTable.Add("StatusCode", Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.UserCancelled)
+                ms.HashTable.Add("StatusCode", Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.CancelledByUser)
                 WinController.TransferControl(ms)
             End Using
             MyBase.RefreshForm()
@@ -609,7 +609,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
 
     Private Sub ClearSyncLog()
         ShowSwitchSyncLog()
-        Dim guidStr As Guid = DefaultTo.Guid(CType(Me.FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString()), Nothing)
+        Dim guidStr As Guid = GuidHelper.ObjectToGuid(CType(Me.FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString()), Nothing)
         Dim result As DialogResult = DisplayMessage.Show(Me, "This will clear all logs for this Switch Sync, even if they are in progress.  Are you sure you want to continue?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If result = DialogResult.Yes Then
             Using ms = New ModelState("SwitchSyncLog.DELETE.GetSyncStatusFromLog")
@@ -627,7 +627,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
                 m_Frm_SwitchSyncProjectLogDetails = New Frm_SwitchSyncProjectLogDetails
                 With m_Frm_SwitchSyncProjectLogDetails
                     .MdiParent = Me
-                    Dim hasLoadedData As Boolean = .LoadData(DefaultTo.Guid(CType(FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString()), Nothing))
+                    Dim hasLoadedData As Boolean = .LoadData(GuidHelper.ObjectToGuid(CType(FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString()), Nothing))
                     If hasLoadedData Then
                         ShowSubForm(m_Frm_SwitchSyncProjectLogDetails)
                         ResizeForm()
@@ -651,7 +651,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
         Dim syncStatus As Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus = SyncDataHelper.GetSyncStatusFromLogDTO(dtoLastLog, Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.NoResults)
         If syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.Completed Then
             Return String.Empty
-        ElseIf syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.CompletedWithErrors OrElse syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.Failed Then
+        ElseIf syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.CompletedWithErrors OrElse syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.Sync_Failed Then
             Return "The last sync failed to complete"
         ElseIf syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.Cancelling OrElse syncStatus = Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.Cancelled Then
             Return "The last sync was cancelled."
@@ -678,7 +678,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
             If ds.Tables.Count > 0 Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     Dim drw As DataRow = ds.Tables(0).Rows(0)
-                    showAllowSettingAdvOptionAndRedo = ConvHelper.TryBoolean(drw(Fields.UseAdvancedSyncOptions.ToString()), False)
+                    showAllowSettingAdvOptionAndRedo = ConvHelper.TryBoolean(drw(Fields.Use_Advanced_Sync_Options.ToString()), False)
                 End If
             End If
         End If
@@ -698,7 +698,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
             .SyncUpdateAction = GetUpdateActionKey()
             .SyncAction = Me.GetSyncAction()
 
-            .LoadDetails(m_frmDetails.GuidFieldValue, GuidHelper.ObjectToGuid(m_frmDetails.ValueInModelState(Fields.SwitchGUID.ToString(), True, False)))
+            .LoadDetails(m_frmDetails.GuidFieldValue, GuidHelper.ObjectToGuid(m_frmDetails.CurrentFieldValue(Fields.SwitchGUID.ToString(), True, False)))
         End With
 
         ShowSubForm(m_Frm_SwitchSyncProjectSyncResults)

@@ -56,6 +56,9 @@ Public Class Frm_SwitchSyncProjectSyncResults
 
 #Region "Properties/Variables"
 
+    ''' <summary>The display option of the window that shows this form (its ribbon's FormDisplayOptions).</summary>
+    Public Property FormDisplayOption As Long
+
     Public Property WarningMessage As String
         Get
             Return m_warningMessage
@@ -160,7 +163,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         m_inSyncRecords = CreateTreeController(inSyncGrid)
         Dim lstItems As New List(Of UniqueModelStateItem)
         lstItems.Add(New UniqueModelStateItem("GUID", detailRecordGuid, DbType.Guid, False))
-        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Status.ToString(), SyncRecordProcessingState.Synched, DbType.Int32, False))
+        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Processing_State.ToString(), SyncRecordProcessingState.Complete, DbType.Int32, False))
         m_inSyncRecords.LoadDataAsync(lstItems)
     End Sub
 
@@ -169,7 +172,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         m_outOfSyncRecords = CreateTreeController(outOfSyncGrid)
         Dim lstItems As New List(Of UniqueModelStateItem)
         lstItems.Add(New UniqueModelStateItem("GUID", detailRecordGuid, DbType.Guid, False))
-        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Status.ToString(), SyncRecordProcessingState.NeedToSync, DbType.Int32, False))
+        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Processing_State.ToString(), SyncRecordProcessingState.Waiting_Evaluation, DbType.Int32, False))
         m_outOfSyncRecords.LoadDataAsync(lstItems)
     End Sub
 
@@ -178,7 +181,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         m_unableToSyncRecords = CreateTreeController(unableToSyncGrid)
         Dim lstItems As New List(Of UniqueModelStateItem)
         lstItems.Add(New UniqueModelStateItem("GUID", detailRecordGuid, DbType.Guid, False))
-        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Status.ToString(), SyncRecordProcessingState.UnableToSync, DbType.Int32, False))
+        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Processing_State.ToString(), SyncRecordProcessingState.Error_Preventing_Completion, DbType.Int32, False))
         m_unableToSyncRecords.LoadDataAsync(lstItems)
     End Sub
 
@@ -189,7 +192,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         lstItems.Add(New UniqueModelStateItem("GUID", detailRecordGuid, DbType.Guid, False))
         ' Uses the same status as the out-of-sync grid; the NotInSwitchRecords flag is what
         ' separates the two record sets.
-        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Status.ToString(), SyncRecordProcessingState.NeedToSync, DbType.Int32, False))
+        lstItems.Add(New UniqueModelStateItem(SwitchSyncCommonFields.Processing_State.ToString(), SyncRecordProcessingState.Waiting_Evaluation, DbType.Int32, False))
         lstItems.Add(New UniqueModelStateItem("NotInSwitchRecords", True, DbType.Boolean, False))
         m_notInSwitchRecords.LoadDataAsync(lstItems)
     End Sub
@@ -580,8 +583,8 @@ Public Class Frm_SwitchSyncProjectSyncResults
             Case SwitchSyncAction.Configured_Sets
                 Return "Port_Name, Button_Type, Button_Number"
             Case SwitchSyncAction.Hunt_Group_Members
-                Return SwitchHuntGroupMember.Fields.Hunt_Pilot_GUID.ToString() _
-                       & "," & SwitchHuntGroupMember.Fields.Device_Name_GUID.ToString()
+                Return SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString() _
+                       & "," & SwitchHuntGroupMember.Fields.Member.ToString()
 
         End Select
 
@@ -715,7 +718,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
                 Dim mstSyncFn As New ModelState(GetPerformSyncAction())
                 mstSyncFn.HashTable.Add("GUID", m_detailRecordValue)
                 mstSyncFn.HashTable.Add("SwitchGUID", m_switchGuid)
-                mstSyncFn.HashTable.Add("SwitchDataSync.RecordsToSync", RecordsToSync.OutOfSync)
+                mstSyncFn.HashTable.Add("SwitchDataSync.RecordsToSync", RecordsToSync.Out_of_Sync_Records)
                 ' Returns at once; FinishedSync runs when the call completes.
                 WinController.TransferControlAsync(mstSyncFn, AddressOf FinishedSync)
 
@@ -778,7 +781,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
 
                 mstSyncFn.HashTable.Add("GUID", m_detailRecordValue)
                 mstSyncFn.HashTable.Add("SwitchGUID", m_switchGuid)
-                mstSyncFn.HashTable.Add("SwitchDataSync.RecordsToSync", RecordsToSync.OutOfSync)
+                mstSyncFn.HashTable.Add("SwitchDataSync.RecordsToSync", RecordsToSync.Out_of_Sync_Records)
                 ' Unlike the full sync, this call is synchronous, so the LoadDetails below already
                 ' shows the result.
                 WinController.TransferControl(mstSyncFn)
@@ -1042,7 +1045,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         '=======================================================================
         'Build Search Group for reference table
         '=======================================================================
-        Dim dropDownSearchGroup As New Unique.Utilities.Search.Group(SearchOperator.Any)
+        Dim dropDownSearchGroup As New Unique.Utilities.Search.Group(SearchOperator.Or)
 
         ' These are the distinct key values from both the base column and the _CAIRS column; nulls
         ' are skipped in BuildSearchGroup.

@@ -181,7 +181,7 @@ Public Class Frm_SwitchSyncRecurrence
         dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime, False)) = nextDateTime
         ' RecurrenceType is 0 for daily, 1 for weekly and 2 for monthly. LoadModToForm reads the
         ' same codes back.
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceType, False)) = recurrenceType
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)) = recurrenceType
 
 
     End Sub
@@ -202,10 +202,10 @@ Public Class Frm_SwitchSyncRecurrence
         recurrenceInterval = CByte(txtDailyEvery.Text)
 
         ' Update dataset
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount, False)) _
             = recurrenceInterval
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DateInterval, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyInterval, False)) _
             = dateInterval
     End Sub
     ' copies all weekly recurrence settings from the form to the mod structure
@@ -217,29 +217,29 @@ Public Class Frm_SwitchSyncRecurrence
         recurrenceInterval = CByte(txtWeeklyRecur.Text)
 
         ' Update DS
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount, False)) _
         = recurrenceInterval
 
         ' Update DS
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Sun, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Sunday, False)) _
         = chkSunday.Checked
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Mon, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Monday, False)) _
         = chkMonday.Checked
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Tue, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Tuesday, False)) _
         = chkTuesday.Checked
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Wed, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Wednesday, False)) _
         = chkWednesday.Checked
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Thu, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Thursday, False)) _
         = chkThursday.Checked
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Fri, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Friday, False)) _
         = chkFriday.Checked
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Sat, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Saturday, False)) _
         = chkSaturday.Checked
     End Sub
 
@@ -301,19 +301,19 @@ Public Class Frm_SwitchSyncRecurrence
             monthlyTheLast = 2
         End If
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekNumberOrder, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekDayType, False)) _
             = monthlyTheLast
 
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DayOrderNumber, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekOrder, False)) _
             = monthlyFirstNumber
 
         ' Update DS
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DayOfMonth, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthInterval, False)) _
             = monthType
 
         ' The same interval field is shared with the daily and weekly patterns. RecurrenceType
         ' decides which meaning applies.
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)) _
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount, False)) _
             = recurrenceInterval
     End Sub
 
@@ -371,7 +371,7 @@ Public Class Frm_SwitchSyncRecurrence
 
             ' The SyncName column is widened to 200 after binding because InitControl sets the
             ' layout.
-            Me.grdScheduleData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncSchedule.Fields.SyncName.ToString()).Width = 200
+            Me.grdScheduleData.UltraGrid.DisplayLayout.Bands(0).Columns(SwitchSyncSchedule.Fields.SyncType.ToString()).Width = 200
         End If
 
     End Sub
@@ -383,7 +383,7 @@ Public Class Frm_SwitchSyncRecurrence
         Dim recurrenceType As Byte
 
         nextDateTime = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime, False)), DateTime)
-        recurrenceType = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceType, False)), Byte)
+        recurrenceType = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)), Byte)
 
 
         ' Set the date time of the appointment
@@ -419,8 +419,8 @@ Public Class Frm_SwitchSyncRecurrence
         Dim dateInterval As Byte
         Dim recurrenceInterval As Byte
 
-        dateInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DateInterval, False)), Byte)
-        recurrenceInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)), Byte)
+        dateInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyInterval, False)), Byte)
+        recurrenceInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount, False)), Byte)
 
         If dateInterval = 0 Then
             radDailyEvery.Checked = True
@@ -434,17 +434,17 @@ Public Class Frm_SwitchSyncRecurrence
         Dim ssSchedule As New SwitchSyncSchedule
         Dim recurrenceInterval As Byte
 
-        recurrenceInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)), Byte)
+        recurrenceInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount, False)), Byte)
 
         txtWeeklyRecur.Text = CStr(recurrenceInterval)
 
-        chkSunday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Sun, False)), Boolean)
-        chkMonday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Mon, False)), Boolean)
-        chkTuesday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Tue, False)), Boolean)
-        chkWednesday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Wed, False)), Boolean)
-        chkThursday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Thu, False)), Boolean)
-        chkFriday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Fri, False)), Boolean)
-        chkSaturday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Sat, False)), Boolean)
+        chkSunday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Sunday, False)), Boolean)
+        chkMonday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Monday, False)), Boolean)
+        chkTuesday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Tuesday, False)), Boolean)
+        chkWednesday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Wednesday, False)), Boolean)
+        chkThursday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Thursday, False)), Boolean)
+        chkFriday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Friday, False)), Boolean)
+        chkSaturday.Checked = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.Saturday, False)), Boolean)
 
     End Sub
 
@@ -456,9 +456,9 @@ Public Class Frm_SwitchSyncRecurrence
         Dim monthlyTheLast As Byte
         Dim monthlyThe2 As Byte
 
-        recurrenceInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)), Byte)
+        recurrenceInterval = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount, False)), Byte)
         ' DayOfMonth holds the monthly mode: 0 is a day number, 1 is "the nth weekday".
-        monthType = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DayOfMonth, False)), Byte)
+        monthType = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthInterval, False)), Byte)
 
         If monthType = 0 Then
             radMonthlyDay.Checked = True
@@ -471,8 +471,8 @@ Public Class Frm_SwitchSyncRecurrence
         txtMonthlyDay1.Text = CStr(monthlyMonthDay1)
         txtMonthlyDay2.Text = CStr(recurrenceInterval)
 
-        monthlyThe2 = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.DayOrderNumber, False)), Byte)
-        monthlyTheLast = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekNumberOrder, False)), Byte)
+        monthlyThe2 = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekOrder, False)), Byte)
+        monthlyTheLast = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekDayType, False)), Byte)
 
         If monthlyThe2 = 0 Then
             cmbMonthlyThe1.Text = MonthDayNumber.First.ToString

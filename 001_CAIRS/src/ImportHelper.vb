@@ -105,16 +105,16 @@ Public Class ImportHelper
         Dim ColumnsToRemove As New ArrayList()
 
         With ColumnsToRemove
-            .Add(consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.ConnectivityTerminalList.Fields.Where.ToString()))
-            .Add(consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.SegmentNumber.ToString()))
+            .Add(consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.ConnectivityTerminalList.Fields.Terminal.ToString()))
+            .Add(consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Connection_Sequence.ToString()))
 
             ' Every ConnectivityPathList field is dropped except Where, SegmentNumber, GUID and
             ' ParentGUID, so path data is reduced to those links.
             For Each field As String In [Enum].GetNames(GetType(Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields))
-                If (field = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.Where.ToString()) Then
-                ElseIf (field = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.SegmentNumber.ToString()) Then
+                If (field = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ConnectionGroup.ToString()) Then
+                ElseIf (field = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.Position.ToString()) Then
                 ElseIf (field = "GUID") Then
-                ElseIf (field = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ParentGUID.ToString()) Then
+                ElseIf (field = Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.ConnectionGUID.ToString()) Then
                 Else
                     .Add(consolidatedTable.Columns(field))
                 End If
@@ -133,20 +133,20 @@ Public Class ImportHelper
 
         ' Columns(name) returns Nothing when absent, so the source tables must supply
         ' TerminalPosition and Number or these With blocks throw.
-        With consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.ConnectivityTerminalList.Fields.TerminalPosition.ToString())
+        With consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.ConnectivityTerminalList.Fields.Position.ToString())
             .Caption = "Terminal Position"
         End With
 
         ' Throws if a source table already supplies a column with the Assignment ID name.
-        consolidatedTable.Columns.Add(Unique.CAIRS.Common.Schema.Assignment.Fields.ID.ToString(), GetType(System.Guid))
-        Dim assignmentColumn As DataColumn = consolidatedTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.ID.ToString())
+        consolidatedTable.Columns.Add(Unique.CAIRS.Common.Schema.Assignment.Fields.StandardDirectoryGUID.ToString(), GetType(System.Guid))
+        Dim assignmentColumn As DataColumn = consolidatedTable.Columns(Unique.CAIRS.Common.Schema.Assignment.Fields.StandardDirectoryGUID.ToString())
         With assignmentColumn
             .Caption = "Directory Number"
             Unique.CAIRS.Common.Display.Properties.ColumnIsDropdown(assignmentColumn) = True
         End With
 
 
-        With consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.Connectivity.Fields.Number.ToString())
+        With consolidatedTable.Columns(Unique.CAIRS.Common.Schema.View.ConnectivityPathList.Fields.Position.ToString())
             .Caption = "Segment Number"
         End With
 
@@ -181,7 +181,7 @@ Public Class ImportHelper
 
         Dim consolidatedTable As DataTable = consolidatedDataset.Tables(Constants.ConsolidatedTable)
         ' Remove throws ArgumentException if no source table had the BillingAccount ID column.
-        consolidatedTable.Columns.Remove(Unique.CAIRS.Common.Schema.BillingAccount.Fields.ID.ToString())
+        consolidatedTable.Columns.Remove(Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAddressGUID.ToString())
         Return consolidatedDataset
 
     End Function
@@ -232,12 +232,12 @@ Public Class ImportHelper
 
         Dim dbo As New Unique.CAIRS.Common.Schema.BillingAccountAdjustment
 
-        For Each field As String In New String() {dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.AdjustedBalance, False), _
-        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.CurrentBalance, False), _
-        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.NewBalance, False), _
-        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.AccountNo, False), _
-        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.BillingStartDate, False), _
-        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.BillingEndDate, False)}
+        For Each field As String In New String() {dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Amount, False), _
+        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.CalculatedAmount, False), _
+        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.FinalCharge, False), _
+        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.BillingAccountGUID, False), _
+        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Date, False), _
+        dbo.Fn(Unique.CAIRS.Common.Schema.BillingAccountAdjustment.Fields.endDate, False)}
 
             Unique.CAIRS.Common.Display.Properties.ColumnReadOnly(dt.Columns(field)) = False
             Unique.CAIRS.Common.Display.Properties.ColumnVisible(dt.Columns(field), True) = True

@@ -25,7 +25,7 @@ Public Class LastAnalogAppearanceManager
     ''' </summary>
     Public Function IsLastAnalogAppearance(btnNumber As Integer, btnType As Unique.DTO.Table.SetTypeButton.ButtonType) As Boolean
         Dim resultMs As Unique.Utilities.ModelState = New Unique.Utilities.ModelState("SetMain.SELECT.IsLastHybridDigitalAppearance")
-        resultMs.HashTable.Add("GUID", confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.DeviceGuid, btnNumber, btnType, 0, DataRowVersion.Current))
+        resultMs.HashTable.Add("GUID", confSet.GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.SetGUID, btnNumber, btnType, 0, DataRowVersion.Current))
         Dim portGuid As Guid = confSet.GetButtonValue(Of Guid)(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.PortGuid, btnNumber, btnType, 0, DataRowVersion.Current)
         ' Deleted rows are not yet saved, so the server cannot see them. They are counted here
         ' and sent along with the request. Deleted rows only have an Original version, so
@@ -164,7 +164,7 @@ Public Class LastAnalogAppearanceManager
             ' Takes the smallest primary key among analog buttons. For example, keys 7 and 3
             ' give 3. With no analog button, Min throws InvalidOperationException.
             primaryKey = (From btnRow As DataRow In refrenceAnalogSet.Tables(confSet.ConfSetButtonSchema.ViewName).Select()
-                          Where CByte(btnRow(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_TYPE, False))) = CInt(Unique.DTO.Table.SetTypeButton.ButtonType.Analog)).Min(Function(b) CInt(b(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.PrimaryKey, False))))
+                          Where CByte(btnRow(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_TYPE, False))) = CInt(Unique.DTO.Table.SetTypeButton.ButtonType.Standard)).Min(Function(b) CInt(b(confSet.ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False))))
         End If
         Dim featureString As String = ""
         Dim featHelper As SwitchFeatureConvert = New SwitchFeatureConvert(m_lastConfSet)

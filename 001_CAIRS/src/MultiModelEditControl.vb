@@ -8,7 +8,7 @@ Imports CAIRS.ControlUtilities.Export
 
 Public Class MultiModelEditControl
     Inherits System.Windows.Forms.UserControl
-    Implements IStandardDataForm, IMetaEditControl
+    Implements IStandardDataForm, IMetaEditControl, Unique.Snare.Navigation.UIDefinition.IManagedDataControl
 
     ReadOnly Property SyncronizationKey As String Implements IMetaEditControl.SyncronizationKey
         Get
@@ -146,10 +146,10 @@ Public Class MultiModelEditControl
         ' this control.
         WinController.TransferControlAsync(modelMain, AddressOf LoadData_AfterLoad)
     End Sub
-    Private Sub LoadData_AfterLoad(sender As Object, modelMain As Utilities.ModelState) Implements IStandardDataForm.AfterLoad
+    Private Sub LoadData_AfterLoad(sender As Object, modelMain As Utilities.ModelState) Implements Unique.Snare.Navigation.UIDefinition.IManagedDataControl.AfterLoad
         AfterLoadData(modelMain)
     End Sub
-    Public Sub ResetData() Implements IStandardDataForm.ResetData
+    Public Sub ResetData() Implements Unique.Snare.Navigation.UIDefinition.IManagedDataControl.ResetData
         ' The old editors are disposed and the tabs cleared; a new load is needed before anything
         ' shows again.
         m_modelMain = Nothing
@@ -169,7 +169,7 @@ Public Class MultiModelEditControl
         Return Nothing
     End Function
     Public Event AfterDataLoaded(sender As Object, e As Utilities.ModelEventArgs) Implements IMetaEditControl.AfterDataLoaded
-    Public Sub AfterLoadData(modelMain As Utilities.ModelState)
+    Public Sub AfterLoadData(modelMain As Utilities.ModelState) Implements IMetaEditControl.AfterLoadData
         Try
             If Me.IsDisposed Then Exit Sub
             Me.m_modelMain = modelMain
@@ -250,7 +250,7 @@ Public Class MultiModelEditControl
     Private Sub DisposeCurrentModelList()
         If m_lstModel Is Nothing Then Exit Sub
 
-        For Each model In m_lstModel
+        For Each model As ModelControl In m_lstModel
             ' False keeps RemoveItem from changing m_lstModel while this For Each walks it; the
             ' list and all tabs are replaced afterwards in one step.
             RemoveItem(model, False)
@@ -365,9 +365,9 @@ Public Class MultiModelEditControl
         cnt.Visible = True
     End Sub
 
-    Public Sub ApplyNewRecordValues(e As InitNewRecordEventArgs)
+    Public Sub ApplyNewRecordValues(e As InitNewRecordEventArgs) Implements IMetaEditControl.ApplyNewRecordValues
         If m_lstModel Is Nothing Then Exit Sub
-        For Each model In m_lstModel
+        For Each model As ModelControl In m_lstModel
             model.ApplyNewRecordValues(e)
         Next
     End Sub
@@ -375,7 +375,7 @@ Public Class MultiModelEditControl
         SetCurrentModel()
     End Sub
 
-    Public ReadOnly Property HasChanges As Boolean Implements Unique.Framework.MetaAssoc.Client.IMetaEditControl.HasChanges, Unique.Snare.Navigation.UIDefinition.IManagedDataControl.HasChanges
+    Public ReadOnly Property HasChanges As Boolean Implements ICAIRSDataForm.HasChanges, Unique.Framework.MetaAssoc.Client.IMetaEditControl.HasChanges, Unique.Snare.Navigation.UIDefinition.IManagedDataControl.HasChanges
         Get
             ' There is nothing to change before data is loaded or while a load exception is shown.
             If Me.MasterModel Is Nothing Then Return False
@@ -453,7 +453,7 @@ Public Class MultiModelEditControl
 
             Return mcg
         End Function
-        Public Sub AfterLoadData(p_modelState As Utilities.ModelState)
+        Public Sub AfterLoadData(p_modelState As Utilities.ModelState) Implements IMetaEditControl.AfterLoadData
             Model = p_modelState
         End Sub
         Private Sub InitEditControl()
@@ -675,7 +675,7 @@ Public Class MultiModelEditControl
             ' With no editor, the value is never applied here.
             Return (EditControl?.TryApplyValue(e)).GetValueOrDefault
         End Function
-        Public Sub ApplyNewRecordValues(e As InitNewRecordEventArgs)
+        Public Sub ApplyNewRecordValues(e As InitNewRecordEventArgs) Implements IMetaEditControl.ApplyNewRecordValues
             EditControl?.ApplyNewRecordValues(e)
         End Sub
     End Class

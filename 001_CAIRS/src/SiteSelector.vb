@@ -56,7 +56,7 @@ Public Class SiteSelector
 
     Private ReadOnly Property fnSiteLevel() As String
         Get
-            Return Schema.Site.Fields.SiteLevel.ToString()
+            Return Schema.Site.Fields.Site_Level.ToString()
         End Get
     End Property
 
@@ -65,7 +65,7 @@ Public Class SiteSelector
         Inherits AssociationDoubleClickEventArgs
         Public Sub New(ByVal node As UltraTreeNode)
             ' The node's GUID is read from the SiteGUID field.
-            MyBase.New(node, Schema.Site.Fields.SiteGUID.ToString())
+            MyBase.New(node, Schema.Site.Fields.GUID.ToString())
         End Sub
         Default Public Shadows ReadOnly Property FieldValue(ByVal whichField As Site.Fields) As Object
             Get

@@ -567,6 +567,10 @@ Public Class StandardDirectoryControl
         Me.MultiModelEditControl1.AfterInitialize()
     End Sub
 
+    Public Sub AfterLoadData(p_modelState As ModelState) Implements Unique.Framework.MetaAssoc.Client.IMetaEditControl.AfterLoadData
+        Me.MultiModelEditControl1.AfterLoadData(p_modelState)
+    End Sub
+
     Public Function TryApplyValue(e As Unique.Framework.MetaAssoc.Client.ApplyValueEventArgs) As Boolean Implements Unique.Framework.MetaAssoc.Client.IMetaEditControl.TryApplyValue
         Return Me.MultiModelEditControl1.TryApplyValue(e)
     End Function

@@ -42,10 +42,10 @@ Public Class StandardSyncHelper
         Dim deleteModel As Unique.CAIRS.WPF.Areas.PendingChange.PendingDeleteViewModel = deleteWindow.ShowForScheduleDelete(requestData)
 
         ' On Cancel the model is returned with nothing sent to the controller.
-        If deleteModel.Result = WPFCAreasDelete.DeleteDialogResult.Cancel Then
+        If deleteModel.Result = WPFCAreasDelete.DeleteDialogResult.Aborted Then
             Return deleteModel
         Else
-            Dim modDeleteReset As New ModelState("SwitchSyncRequest.DELETE.SetSchedule")
+            Dim modDeleteReset As New UTX.ModelState("SwitchSyncRequest.DELETE.SetSchedule")
             deleteModel.UpdateDeleteModel(modDeleteReset)
             WinController.TransferControl(modDeleteReset)
             ' Re-read from the model state the transfer left, so the caller's model holds the
@@ -82,7 +82,7 @@ Public Class StandardSyncHelper
             If Not runSyncAfter Then
                 Return True
             Else
-                Dim modelCancel As New ModelState("SwitchSyncRequest.INSERT.SyncCancelSpecificRecord")
+                Dim modelCancel As New UTX.ModelState("SwitchSyncRequest.INSERT.SyncCancelSpecificRecord")
                 modelCancel.HashTable("SwitchSyncRequest") = requestData
                 Return WinController.TransferControl(modelCancel)
             End If
@@ -204,7 +204,7 @@ Public Class StandardSyncHelper
             Return
         End If
 
-        Dim modelSyncRecord As New ModelState("SwitchSyncRequest.INSERT.SyncSpecificRecord")
+        Dim modelSyncRecord As New UTX.ModelState("SwitchSyncRequest.INSERT.SyncSpecificRecord")
         ' Set on every call, so the flag is False rather than absent when not running through
         ' LORVEBEX.
         modelSyncRecord.HashTable("CESMonitor.RunFromLORVEBEX") = runThroughLorvebex

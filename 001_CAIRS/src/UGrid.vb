@@ -207,7 +207,7 @@ Public Class UGrid
     ''' </summary>
     Private Sub BasicGridFilterForSearchControl(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim searchText As String = SearchControl.Item(False)
+        Dim searchText As String = SearchControl.CurrentText()
         Dim dictColumns As Dictionary(Of String, String) = GetColumnsInSearchText(searchText)
         If dictColumns Is Nothing Then Exit Sub
 

@@ -55,7 +55,7 @@ Public Class WorkCenterExportHelper
                 Else
                     Dim lastActivity As CombinedOrderActivity = lstCombineForWorkCenter(lstCombineForWorkCenter.Count - 1)
                     If lastActivity.ClosingDate IsNot Nothing Then
-                        If act.WorkCenterStatusValue = eExpectedStatus.Open Then
+                        If act.WorkCenterStatusValue = Unique.CAIRS.Common.Schema.WorkOrderMain.CurrentStatus.Open Then
                             bAddRecord = True
                         End If
 
@@ -78,7 +78,7 @@ Public Class WorkCenterExportHelper
                 End If
 
                 'update last record
-                If act.WorkCenterStatusValue = eExpectedStatus.Complete Then
+                If act.WorkCenterStatusValue = Unique.CAIRS.Common.Schema.WorkOrderMain.CurrentStatus.Completed Then
                     ' The list is never empty here, because an empty list always gets a record
                     ' above.
                     Dim lastRec As CombinedOrderActivity = lstCombineForWorkCenter(lstCombineForWorkCenter.Count - 1)

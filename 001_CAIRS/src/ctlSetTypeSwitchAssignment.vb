@@ -179,7 +179,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
             ' Matches the displayed cell text against the enum name of the button type.
             Dim cellVal As String = row.Cells(SetTypeVirtualButton.Fields.Button_Type.ToString).Text
             If cellVal = cbt.ToString Then
-                arrayOfRowIndexes.Add(row.Cells(SetTypeVirtualButton.Fields.btnnum.ToString).Value.ToString)
+                arrayOfRowIndexes.Add(row.Cells(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString).Value.ToString)
             End If
         Next
 
@@ -205,7 +205,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
         ' Only unsaved (Added) rows of this type are seen, sorted by btnnum. Generation resumes at
         ' the group after the highest-numbered one. With none, startNum is 0, so groups run 0
         ' through numSwitches.
-        Dim dvDeletedRows As New DataView(m_dtVirtualButtons, SetTypeVirtualButton.Fields.Button_Type.ToString & "=" & CStr(CByte(cbt)), SetTypeVirtualButton.Fields.btnnum.ToString, DataViewRowState.Added)
+        Dim dvDeletedRows As New DataView(m_dtVirtualButtons, SetTypeVirtualButton.Fields.Button_Type.ToString & "=" & CStr(CByte(cbt)), SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString, DataViewRowState.Added)
         Dim startNum As Integer = 0
         If dvDeletedRows.Count > 0 Then
             startNum = 1 + CInt(dvDeletedRows.Item(dvDeletedRows.Count - 1).Row(refTbl.Fn(SetTypeVirtualButton.Fields.Group_Number, False)))
@@ -240,7 +240,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
                         ' beginningNumber is kept.
                         If m_dtVirtualButtons.Rows.Count > 0 Then
                             If m_dtVirtualButtons.Rows(m_dtVirtualButtons.Rows.Count - 1).RowState <> DataRowState.Deleted Then
-                                beginningNumber = 1 + CInt(m_dtVirtualButtons.Rows(m_dtVirtualButtons.Rows.Count - 1)(refTbl.Fn(SetTypeVirtualButton.Fields.btnnum, False)))
+                                beginningNumber = 1 + CInt(m_dtVirtualButtons.Rows(m_dtVirtualButtons.Rows.Count - 1)(refTbl.Fn(SetTypeVirtualButton.Fields.Virtual_Button_Number, False)))
                             End If
 
                         End If
@@ -249,11 +249,11 @@ Partial Public Class ctlSetTypeSwitchAssignment
                     Dim btnseq As Integer = GetNextVirtualBtnNumber(arrClusters, beginningNumber)
                     'add virtbtnrecord
                     Dim drVirtBtn As DataRow = m_dtVirtualButtons.NewRow
-                    drVirtBtn(SetTypeVirtualButton.Fields.virtbtn_ID.ToString) = Guid.NewGuid
+                    drVirtBtn(SetTypeVirtualButton.Fields.GUID.ToString) = Guid.NewGuid
                     ' Stored as the enum value. The DataView filter above compares it as a byte.
                     drVirtBtn(SetTypeVirtualButton.Fields.Button_Type.ToString) = cbt
-                    drVirtBtn(SetTypeVirtualButton.Fields.btnnum.ToString) = btnseq
-                    drVirtBtn(SetTypeVirtualButton.Fields.button_ID.ToString) = drSwitch(SetTypeButton.Fields.button_ID.ToString)
+                    drVirtBtn(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString) = btnseq
+                    drVirtBtn(SetTypeVirtualButton.Fields.SetTypeButtonGUID.ToString) = drSwitch(SetTypeButton.Fields.GUID.ToString)
                     drVirtBtn(SetTypeVirtualButton.Fields.Group_Number.ToString) = SwitchInc
                     drVirtBtn(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString) = m_SetTypeBySwitchTypeGUID
                     m_dtVirtualButtons.Rows.Add(drVirtBtn)
@@ -262,7 +262,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
         Next
     End Sub
     Private Function rowNotinVirtualTable(ByVal drPhysicalBtn As DataRow, ByVal dtVirtButtons As DataTable, ByVal groupNum As Integer) As Boolean
-        Dim pBtnID As Guid = CType(drPhysicalBtn(SetTypeButton.Fields.button_ID.ToString), Guid)
+        Dim pBtnID As Guid = CType(drPhysicalBtn(SetTypeButton.Fields.GUID.ToString), Guid)
         'look in virtual table for button ID.  If exists, return false
         Dim bolNotInVirtTable As Boolean = True
         For Each vbtn As DataRow In dtVirtButtons.Rows
@@ -332,7 +332,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
                     If virtBtnNumbers(iNum) = 0 Then
                         virtBtnNumbers(iNum) = 1
                     Else
-                        Dim btnnum As Integer = CInt(row(SetTypeVirtualButton.Fields.btnnum.ToString))
+                        Dim btnnum As Integer = CInt(row(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))
                         DisplayMessage.ShowMessage("Error, " & btnnum & " number used twice", MsgBoxStyle.OkOnly, Nothing)
                     End If
                 End If
@@ -345,7 +345,7 @@ Partial Public Class ctlSetTypeSwitchAssignment
     ''' not fill them.
     ''' </summary>
     Private Sub ugSwitch_AfterRowInsert(ByVal sender As Object, ByVal e As RowEventArgs) Handles ugSwitch.AfterRowInsert
-        e.Row.Cells(SetTypeVirtualButton.Fields.virtbtn_ID.ToString).Value = Guid.NewGuid
+        e.Row.Cells(SetTypeVirtualButton.Fields.GUID.ToString).Value = Guid.NewGuid
         e.Row.Cells(SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID.ToString).Value = m_SetTypeBySwitchTypeGUID
     End Sub
 

@@ -227,7 +227,7 @@ Public Class FrmConsolidateNumberPlansCompare
     ''' <param name="customSearch">The custom search.</param>
     ''' <param name="gscItem">The GSC item.</param>
     Protected Overridable Sub LoadTreeData_AddModelStateKeys(customSearch As List(Of Unique.Utilities.UniqueModelStateItem), gscItem As GridSearchControl)
-        Dim searchString As String = gscItem.Item(True)
+        Dim searchString As String = gscItem.GetSearchString(True)
         ' An empty search string adds no key, so the load runs unfiltered.
         If searchString <> String.Empty Then
             ' Get the default setting

@@ -39,13 +39,13 @@ Public Class FrmCustomerCodeEnhancedAccountAssoc
     Private Sub TreeController_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs)
         ' Each new link row takes the customer code currently searched, so the user never enters
         ' it.
-        e.rowManagerForNewRow.UpdateFieldIfFound(CustomerCodeAccountAssoc.Fields.CustomerCodeRef.ToString(), Me.SearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(CustomerCodeAccountAssoc.Fields.CustomerCodeGUID.ToString(), Me.SearchGuid)
     End Sub
 
     Private Sub TreeController_BeforeCellDataUpdated(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinDataSource.CellDataUpdatingEventArgs)
         ' Only the creation date is moved to the end of the entered day; other columns are updated
         ' unchanged.
-        If e.Column.Key = CustomerCodeAccountAssoc.Fields.CreationDate.ToString() Then
+        If e.Column.Key = CustomerCodeAccountAssoc.Fields.Billing_Start_Date.ToString() Then
             UltraGridHelper.AppendEndOfDayTimeBeforeUpdate(sender, e)
         End If
     End Sub

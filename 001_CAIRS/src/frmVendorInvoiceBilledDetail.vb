@@ -111,7 +111,7 @@ Public Class FrmVendorInvoiceBilledDetail
     Private ReadOnly Property CurrentBillingRunGuid() As System.Guid
         Get
             ' The billing run GUID is read from the invoice's BillingPeriodGUID field.
-            Return GuidHelper.ObjectToGuid(Me.Item(Unique.CAIRS.Common.Schema.BillingPeriodInvoice.Fields.BillingPeriodGUID.ToString, True, False))
+            Return GuidHelper.ObjectToGuid(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BillingPeriodInvoice.Fields.BillingRunGUID.ToString, True, False))
         End Get
     End Property
 

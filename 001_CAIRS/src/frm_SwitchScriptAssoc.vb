@@ -58,9 +58,9 @@ Public Class frm_SwitchScriptAssoc
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Override.ActiveRowAppearance.BackColor = Drawing.Color.White
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Override.ActiveRowAppearance.ForeColor = Drawing.Color.Black
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.GUID.ToString()).Hidden = True
-        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.SwitchTypeName.ToString()).Hidden = True
-        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.SwitchID.ToString()).Hidden = True
-        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.ScriptID.ToString()).Hidden = True
+        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.SwitchType.ToString()).Hidden = True
+        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.ScriptAssocGUID.ToString()).Hidden = True
+        Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.GUID.ToString()).Hidden = True
         Me.grdScriptAssoc.DisplayLayout.Bands(0).Columns(SwitchScriptAssociation.Fields.SwitchType.ToString()).Hidden = True
 
         Displays.MakeDropDown(m_gridDataSet, Me.grdScriptAssoc)

@@ -59,13 +59,21 @@ Public Class UniqueModelStateItem
         Return New UniqueModelStateItem(keyInModelState, valueInModelState)
     End Function
 
+    ''' <summary>
+    ''' A fixed value; reAddIfMissing puts the key back into a load's model whenever it is missing
+    ''' there, includeIfValueIsNothing sends it even when the value is Nothing.
+    ''' </summary>
+    Public Shared Function CreateForConstant(keyInModelState As String, valueInModelState As Object, reAddIfMissing As Boolean, includeIfValueIsNothing As Boolean) As UniqueModelStateItem
+        Return New UniqueModelStateItem(keyInModelState, valueInModelState, System.Data.DbType.Object, reAddIfMissing) With {.IncludeIfValueIsNothing = includeIfValueIsNothing}
+    End Function
+
     Public Shared Function CreateForParentColumn(columnName As String) As UniqueModelStateItem
         Return New UniqueModelStateItem(columnName)
     End Function
 
     Public ReadOnly Property ColumnName As String
     Public ReadOnly Property KeyInModelState As String
-    Public ReadOnly Property ValueInModelState As Object
+    Public Property ValueInModelState As Object
     Public ReadOnly Property DbType As System.Data.DbType
     Public ReadOnly Property ReAddIfMissing As Boolean
     ''' <summary>

@@ -8,6 +8,15 @@ Imports System.Xml.Linq
 ''' direct-SQL flag and help markup.
 ''' </summary>
 Public Class ImportActions
+    Implements ImportActions.Filter.IImportFilter
+
+    ''' <summary>What an import screen asks of an import step before it offers a direct SQL import.</summary>
+    Public Class Filter
+        Public Interface IImportFilter
+            ReadOnly Property EnableDirectSQLImport As Boolean
+        End Interface
+    End Class
+
 
     ''' <summary>
     ''' Keeps class names in the order BuildList adds them, which is the order AllowedActions
@@ -275,7 +284,7 @@ Public Class ImportActions
     End Property
 
     Private m_EnableDirectSQLImport As Boolean
-    Public ReadOnly Property EnableDirectSQLImport() As Boolean
+    Public ReadOnly Property EnableDirectSQLImport() As Boolean Implements ImportActions.Filter.IImportFilter.EnableDirectSQLImport
         Get
             Return m_EnableDirectSQLImport
         End Get

@@ -152,15 +152,15 @@ Public Class BulkImportRecord
         ' Same import-type dispatch as DoList. Both must cover the same ImportType values.
         Select Case CType(l_DTO.ImportType, DTO.Table.BulkImportProject.ImportType)
 
-            Case DTO.Table.BulkImportProject.ImportType.NotSelected
+            Case DTO.Table.BulkImportProject.ImportType.None
                 Throw New InformationMessageException("Please select an import type.")
 
-            Case DTO.Table.BulkImportProject.ImportType.CellPhone : DoSelect_CellPhone(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.Cell_Phone : DoSelect_CellPhone(p_modelState, l_DTO)
             Case DTO.Table.BulkImportProject.ImportType.Circuit : DoSelect_Circuit(p_modelState, l_DTO)
             Case DTO.Table.BulkImportProject.ImportType.Hardware : DoSelect_Hardware(p_modelState, l_DTO)
-            Case DTO.Table.BulkImportProject.ImportType.StandardDirectory : DoSelect_StandardDirectory(p_modelState, l_DTO)
-            Case DTO.Table.BulkImportProject.ImportType.StandardSet : DoSelect_StandardSetImport(p_modelState, l_DTO)
-            Case DTO.Table.BulkImportProject.ImportType.WorkOrder : DoSelect_WorkOrder(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.Standard_Directory : DoSelect_StandardDirectory(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.Standard_Set : DoSelect_StandardSetImport(p_modelState, l_DTO)
+            Case DTO.Table.BulkImportProject.ImportType.Order_or_Trouble : DoSelect_WorkOrder(p_modelState, l_DTO)
 
             Case Else : Throw New EnumNotImplementedException(CType(l_DTO.ImportType, DTO.Table.BulkImportProject.ImportType).ToString)
         End Select
@@ -355,14 +355,14 @@ Public Class BulkImportRecord
         ' EnumNotImplementedException, while NotSelected gives the user a plain message instead.
         Select Case CType(l_projectDTO.ImportType, DTO.Table.BulkImportProject.ImportType)
 
-            Case DTO.Table.BulkImportProject.ImportType.NotSelected : Throw New InformationMessageException("Please select an import type.")
+            Case DTO.Table.BulkImportProject.ImportType.None : Throw New InformationMessageException("Please select an import type.")
 
-            Case DTO.Table.BulkImportProject.ImportType.CellPhone : DoList_CellPhone(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.Cell_Phone : DoList_CellPhone(p_modelState, l_projectDTO)
             Case DTO.Table.BulkImportProject.ImportType.Circuit : DoList_Circuit(p_modelState, l_projectDTO)
             Case DTO.Table.BulkImportProject.ImportType.Hardware : DoList_Hardware(p_modelState, l_projectDTO)
-            Case DTO.Table.BulkImportProject.ImportType.StandardDirectory : DoList_StandardDirectory(p_modelState, l_projectDTO)
-            Case DTO.Table.BulkImportProject.ImportType.StandardSet : DoList_StandardSetImport(p_modelState, l_projectDTO)
-            Case DTO.Table.BulkImportProject.ImportType.WorkOrder : DoList_WorkOrder(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.Standard_Directory : DoList_StandardDirectory(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.Standard_Set : DoList_StandardSetImport(p_modelState, l_projectDTO)
+            Case DTO.Table.BulkImportProject.ImportType.Order_or_Trouble : DoList_WorkOrder(p_modelState, l_projectDTO)
 
             Case Else : Throw New EnumNotImplementedException(CType(l_projectDTO.ImportType, DTO.Table.BulkImportProject.ImportType).ToString)
         End Select
@@ -466,15 +466,15 @@ Public Class BulkImportRecord
         Dim l_schemaObject As IBulkImportRecordStandardSet
         ' Only CISCO and CALTETIX3C switches have phone display lists. Every other type stops with a
         ' message, so l_schemaObject is always set when it reaches the HashTable.
-        Select Case CType(switchDTO.SwitchType, Switch.SwitchTypes)
-            Case Switch.SwitchTypes.CISCO
+        Select Case CType(switchDTO.SwitchType, Unique.DTO.Table.Switch.SwitchType)
+            Case Unique.DTO.Table.Switch.SwitchType.Unified_Communications_Manager
                 Dim l_disp As New DK.BulkImportCiscoPhone.DisplayList
                 m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName
                 m_settings.Displays.ListClass = l_disp
 
                 l_schemaObject = New BulkImportCiscoPhone.SchemaName
 
-            Case Switch.SwitchTypes.CALTETIX3C
+            Case Unique.DTO.Table.Switch.SwitchType.CALTETIX_3C
                 Dim l_disp As New DK.BulkImportCALTETIX3CPhone.DisplayList
                 m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName
                 m_settings.Displays.ListClass = l_disp

@@ -80,7 +80,7 @@ Public Class ImportDependencyQuery
         ' For BuildingGUID, a field containing "~~~" is ordered by BuildingName instead of by its
         ' own text.
         If strDepField = "BuildingGUID" AndAlso strField.Contains("~~~") Then
-          orderByList &= Common.Schema.View.SitePath.Fields.BuildingName.ToString
+          orderByList &= Common.Schema.Building.Fields.Building_Name.ToString
         Else
           orderByList &= strField
         End If
@@ -189,9 +189,9 @@ Public Class ImportDependencyQuery
     Dim objHelper As New DAOHelper(Nothing, Nothing, Nothing)
     Dim cn As Data.Common.DbConnection = objHelper.DB.CreateConnection()
     Dim dt As New DataTable("Table1")
-    dt.Columns.Add(Common.StateItems.ImportExternalData.DependencyCountTable.fldType.ToString, GetType(String))
-    dt.Columns.Add(Common.StateItems.ImportExternalData.DependencyCountTable.fldCount.ToString, GetType(Integer))
-    dt.Columns.Add(Common.StateItems.ImportExternalData.DependencyCountTable.fldFullCountObtained.ToString, GetType(Boolean))
+    dt.Columns.Add(Common.StateItems.ImportExternalData.DependencyCountTable.Field.ToString, GetType(String))
+    dt.Columns.Add(Common.StateItems.ImportExternalData.DependencyCountTable.Count.ToString, GetType(Integer))
+    dt.Columns.Add(Common.StateItems.ImportExternalData.DependencyCountTable.Serializable.ToString, GetType(Boolean))
     For Each strField As String In Common.ImportDependencyDefinition.GetActionDependencyFields(p_modelState.HashTable("ImportExternalData.ActionType").ToString)
       Dim hstFieldNameReplacements As Collections.Hashtable = Common.ImportDependencyDefinition.GetQuery_CustomFields(p_modelState.HashTable("ImportExternalData.ActionType").ToString, strField)
       ' Both prefixes share the same FROM/join tail, so the COUNT fallback runs over the same rows
@@ -274,7 +274,7 @@ Public Class ImportDependencyQuery
       End Try
     Next
 
-    Dim objView As New DataView(dt, "", Common.StateItems.ImportExternalData.DependencyCountTable.fldCount.ToString & " DESC", DataViewRowState.CurrentRows)
+    Dim objView As New DataView(dt, "", Common.StateItems.ImportExternalData.DependencyCountTable.Count.ToString & " DESC", DataViewRowState.CurrentRows)
     Dim objDS As New DataSet : objDS.Tables.Add(objView.ToTable)
     ' The result is stored under "DataSet", not the "ImportExternalData.DataSet" key used by
     ' DoSelect.
@@ -312,7 +312,7 @@ Public Class ImportDependencyQuery
     ' For Building5 with both a ConnectionName and a Site filter, the WHERE text is replaced by
     ' two IN subqueries. They restrict Connection1 by connection group name and Building5 by the
     ' terminal's site.
-    If actionField = Common.Schema.View.ConnectivityPathList.Fields.Building5.ToString AndAlso Not (hstDepFilter Is Nothing) AndAlso hstDepFilter.Contains(Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString) AndAlso hstDepFilter.Contains(Common.Schema.Site.Fields.Site.ToString) Then
+    If actionField = Common.Schema.ConnectionMultiple.Fields.Building5.ToString AndAlso Not (hstDepFilter Is Nothing) AndAlso hstDepFilter.Contains(Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString) AndAlso hstDepFilter.Contains(Common.Schema.Site.Fields.Site.ToString) Then
       filterValues = " WHERE " & Common.Schema.ConnectionMultiple.Fields.Connection1.ToString & " IN (SELECT " & New Common.Schema.ConnectionPath().Fn(Common.Schema.ConnectionPath.Fields.Connection1, True) & _
         " FROM ConnectionGroup,ConnectionPath WHERE " & New Common.Schema.ConnectionGroup().Fn(Common.Schema.ConnectionGroup.Fields.GUID, True) & "=" & New Common.Schema.ConnectionPath().Fn(Common.Schema.ConnectionPath.Fields.ConnectionGroupGUID, True) & _
         " AND " & Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString & "='" & hstDepFilter(Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString).ToString.Replace("'", "''") & filterValues & "')"

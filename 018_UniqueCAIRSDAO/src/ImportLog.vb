@@ -44,15 +44,15 @@ Public Class ImportLog
         Dim cmdBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(helper)
 
         cmdBuilder.AddRawSQLText("SELECT ")
-        cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.RecordGUID, True))
+        cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.GUID, True))
         cmdBuilder.AddCommaToSQLText()
         cmdBuilder.AddRawSQLText(ImportProject.Fields.ProjectName.ToString)
         cmdBuilder.AddCommaToSQLText()
-        cmdBuilder.AddRawSQLText(ImportProject.Fields.ProjectNumber.ToString)
+        cmdBuilder.AddRawSQLText(ImportProject.Fields.Action.ToString)
         cmdBuilder.AddCommaToSQLText()
         cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ActivityDate.ToString)
         cmdBuilder.AddCommaToSQLText()
-        cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.FileName, True))
+        cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.Description, True))
         cmdBuilder.AddCommaToSQLText()
         ' Correlated count of detail rows per import; it reaches zero when every record has been
         ' undone.
@@ -61,7 +61,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText(" WHERE ")
         cmdBuilder.AddRawSQLText(New ImportLogDetail().Fn(ImportLogDetail.Fields.ImportLogMainGUID, False))
         cmdBuilder.AddRawSQLText("=")
-        cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.RecordGUID, True))
+        cmdBuilder.AddRawSQLText(New ImportLogMain().Fn(ImportLogMain.Fields.GUID, True))
         cmdBuilder.AddRawSQLText(")")
         cmdBuilder.AddRawSQLText(" AS PendingUndoRecords")
         cmdBuilder.AddRawSQLText(" FROM ")
@@ -71,9 +71,9 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText(" LEFT OUTER JOIN ")
         cmdBuilder.AddRawSQLText(ImportProject.TblName)
         cmdBuilder.AddRawSQLText(" ON ")
-        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ProjectID_FK.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ImportProjectGUID.ToString)
         cmdBuilder.AddRawSQLText("=")
-        cmdBuilder.AddRawSQLText(New ImportProject().Fn(ImportProject.Fields.RecordGUID, True))
+        cmdBuilder.AddRawSQLText(New ImportProject().Fn(ImportProject.Fields.GUID, True))
 
         cmdBuilder.AddRawSQLText(" ORDER BY ")
         cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ActivityDate.ToString)
@@ -137,7 +137,7 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText("ImportLogMain")
 
         cmdBuilder.AddRawSQLText(" WHERE ")
-        cmdBuilder.AddRawSQLText(Schema.ImportLogMain.Fields.RecordGUID.ToString)
+        cmdBuilder.AddRawSQLText(Schema.ImportLogMain.Fields.GUID.ToString)
 
         cmdBuilder.AddRawSQLText("=")
         cmdBuilder.AddRawSQLText("@GUID")
@@ -161,11 +161,11 @@ Public Class ImportLog
         Dim cmdBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(helper)
 
         cmdBuilder.AddRawSQLText("SELECT ")
-        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.ImportAction.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.DeleteAction.ToString)
         cmdBuilder.AddRawSQLText(" FROM ")
         cmdBuilder.AddRawSQLText("ImportLogMain")
         cmdBuilder.AddRawSQLText(" WHERE ")
-        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.RecordGUID.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogMain.Fields.GUID.ToString)
         cmdBuilder.AddRawSQLText("=")
         cmdBuilder.AddRawSQLText("@GUID")
 
@@ -173,7 +173,7 @@ Public Class ImportLog
         helper.DB.AddInParameter(actionCommand, "@GUID", DbType.String, p_modelState.HashTable("GUID").ToString)
         ' Fails if no ImportLogMain row has this GUID. The stored ImportAction is the action key
         ' replayed for each record.
-        Dim action As String = helper.FillDataTable(actionCommand).Rows(0).Item(0).ToString
+        Dim action As String = helper.FillDataTable(actionCommand, "ImportLogMain").Rows(0).Item(0).ToString
 
         'Get the detail rows
         cmdBuilder = New DAOHelper.DAOCommandBuilder(helper)
@@ -188,11 +188,11 @@ Public Class ImportLog
         cmdBuilder.AddRawSQLText("@GUID")
 
         cmdBuilder.AddRawSQLText(" ORDER BY ")
-        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.DetailSequence.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.RecordOrder.ToString)
         cmdBuilder.AddRawSQLText(" DESC")
         Dim detailsCommand As DbCommand = cmdBuilder.BuildDbCommand
         helper.DB.AddInParameter(detailsCommand, "@GUID", DbType.String, p_modelState.HashTable("GUID").ToString)
-        Dim dt_details As DataTable = helper.FillDataTable(detailsCommand)
+        Dim dt_details As DataTable = helper.FillDataTable(detailsCommand, "ImportLogDetail")
 
         Dim lastError As Exception = Nothing
 
@@ -244,7 +244,7 @@ Public Class ImportLog
             cmdBuilder.AddRawSQLText("ImportLogMain")
 
             cmdBuilder.AddRawSQLText(" WHERE ")
-            cmdBuilder.AddRawSQLText(ImportLogMain.Fields.RecordGUID.ToString)
+            cmdBuilder.AddRawSQLText(ImportLogMain.Fields.GUID.ToString)
 
             cmdBuilder.AddRawSQLText("=")
             cmdBuilder.AddRawSQLText("@GUID")
@@ -357,17 +357,17 @@ Public Class ImportLog
         cmdBuilder.AddCommaToSQLText()
         cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.ImportLogMainGUID.ToString)
         cmdBuilder.AddCommaToSQLText()
-        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.DetailSequence.ToString)
+        cmdBuilder.AddRawSQLText(ImportLogDetail.Fields.RecordOrder.ToString)
         cmdBuilder.AddRawSQLText(") SELECT ")
         cmdBuilder.AddRawSQLText("'" & recGUID.ToString & "'")
         cmdBuilder.AddCommaToSQLText()
-        Dim mainID As String = dataRow_ImportLogMain(ImportLogMain.Fields.RecordGUID.ToString).ToString
+        Dim mainID As String = dataRow_ImportLogMain(ImportLogMain.Fields.GUID.ToString).ToString
         cmdBuilder.AddRawSQLText("@MainID")
         cmdBuilder.AddCommaToSQLText()
         ' Sequence is one past the highest for this import, starting at 1, e.g. existing 1,2,3
         ' gives 4. DoUndo relies on this order. The aggregate SELECT always yields one row, so
         ' ISNULL supplies the 1 when none exist.
-        cmdBuilder.AddRawSQLText("ISNULL(MAX(" & ImportLogDetail.Fields.DetailSequence.ToString & ")+1,1) FROM ImportLogDetail WHERE " & _
+        cmdBuilder.AddRawSQLText("ISNULL(MAX(" & ImportLogDetail.Fields.RecordOrder.ToString & ")+1,1) FROM ImportLogDetail WHERE " & _
                                  ImportLogDetail.Fields.ImportLogMainGUID.ToString & "=@MainID")
 
         Try

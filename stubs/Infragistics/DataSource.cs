@@ -191,6 +191,9 @@ namespace Infragistics.Win.UltraWinDataSource
             return data;
         }
 
+        /// <summary>The value of the column at the given position of the row's band.</summary>
+        public object GetCellValue(int columnIndex) { return GetCellValue(Band.Columns[columnIndex]); }
+
         /// <summary>CellDataUpdating may cancel; else the value is kept (unless CacheData is cleared, when the next read asks CellDataRequested) and CellDataUpdated raised.</summary>
         public void SetCellValue(UltraDataColumn column, object value)
         {

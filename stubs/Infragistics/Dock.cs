@@ -17,8 +17,8 @@ namespace Infragistics.Win.UltraWinDock
     public enum DockedLocation { Floating, DockedLeft, DockedRight, DockedTop, DockedBottom }
     public enum ChildPaneStyle { HorizontalSplit, VerticalSplit, TabGroup, SlidingGroup, Dynamic }
     public enum WindowStyle { Default, Standard, Flat, Office2000, OfficeXP, Office2003, VisualStudio2005, Office2007, WindowsVista, VisualStudio2008, AppStylist, BeaconApplication, Boxed, DockArea, DockablePaneWithTabs, EnhancedToolWindow, FormStyle, HwndHost, LayeredAndCaption, List, MDI, Office11OutlookBar, Office12, Office2003SoftBorders, Office2005, Office2007Dock, Office2007ToolWindow, Office2008, RoundAllCorners, SlideAndFadeWindowsXP, SlideInTab, SlidingTabs, SmartTab, Solid3D, SolidOpacity, SquareOS, StandardToolWindow, TabGroup, Tabbed, Tool, ToolWindow, UltraApplication, VS2005, VS2005PropertyPad, VS2005ToolWindow, VS2008Toolbox, VSNet, VerticalDocument, VisualStudio2005AutoHideWindowWithShadow, VisualStudio2005OptionsDialog, VisualStudio2005ToolWindowAlternate, VisualStudio2010, VisualStudio70, Window, Window2000 }
-    public enum DockAreaLayoutStyle { Default, FillContainer, OffsetTabs, Auto, AutoSync, BeforeSibling, BestFit, CascadingTabGroups, Container, DeferredLayout, DisplayAreaOverlap, DockContainer, DomainSpecific, EqualSized, ExactArrangement, ExactPercentInTarget, ExpandToFillSpace, ExtendContainerSizeAtSides, ExtendTabGroupsToContainerEdges, Fill, FillDockAreas, Flow, GridBagLayout, Horizontal, MaxColumns, MergeNonOverlappingPanes, MultiplePanesSideBySide, OuterBorders, PanesEvenlyByDockArea, ResizeAllAreas, RowsShareWidth, SeparateAreas, SideBySide, SimpleLayout, Simplified, SingleBand, SingleDockAreaImmovableTabGroup, SingleMaximizePane, SinglePaneHeaders, SingleTabStack, SizeInWeight, SnapToAdjacentPanes, SplitAsWide, SplitBorders, SplitWithTabsEqual, StackedWithDocumentsOnBottom, TilePreviously, TopBottomAndMiddle, TraditionalDocking, UseGroupLocationHint, VS2005, VertSplitHTab, VisualStudio, WithRootLayoutManager, XPTaskBarLayout }
-    public enum DragWindowStyle { Default, Outline, OutlineWithIndicators, Full, LayeredWindow, LayeredWindowWithIndicators, Aero, AeroDockWindowAndPane, AlphaBlend, BackgroundTransparentNoCaption, BehindControl, Caption, Classic, Complex, GhostCaptionAndImage, GhostedWindowWithOutline, ImmediateDock, ImmediateDrag, LayeredAndCaption, LayeredSemiTransparent, LayeredShadowed, LiveDockAndSiblingPreviews, LiveFloatingWindow, LiveIndicators, LiveWindows, LiveWithoutAlphaBlendForm, MiniWindow, MinimumOpacity, OpaqueWhileDocked, PanesWithTransparency, SemiTransparent, SemiTransparentWindow, ShowPaneContents, Simple, SimpleTransparent, SimpleWindow, SingleWindow, SmallCaptionOnly, SmallCaptionWithImageAndText, SmoothRectangularDotted, SmoothRectangularOutline, SolidOpacity, SolidTransparent, SolidWindowNoOpacity, SplitWindow, SquareEdgesTransparent, StandardDisplay, TabbedPaneFull, ToolWindow, TranslucentBlend, TranslucentComplex, TranslucentDragWindow, TranslucentImage, TransparentFullContent, TransparentLayeredWindow, TransparentUI, TransparentWindow, TransparentWithoutOpacity, WindowOnly, WindowOutline, WindowPreview, WindowRegion, WindowsForm, WindowsFormsTransparent, WindowsVista }
+    public enum DockAreaLayoutStyle { Default, FillContainer, OffsetTabs, Auto, AutoSync, BeforeSibling, BestFit, CascadingTabGroups, Container, DeferredLayout, DisplayAreaOverlap, DockContainer, DomainSpecific, EqualSized, ExactArrangement, ExactPercentInTarget, ExpandToFillSpace, ExtendContainerSizeAtSides, ExtendTabGroupsToContainerEdges, Fill, FillDockAreas, Flow, GridBagLayout, Horizontal, MaxColumns, MergeNonOverlappingPanes, MultiplePanesSideBySide, OuterBorders, PanesEvenlyByDockArea, ResizeAllAreas, RowsShareWidth, SeparateAreas, SideBySide, SimpleLayout, Simplified, SingleBand, SingleDockAreaImmovableTabGroup, SingleMaximizePane, SinglePaneHeaders, SingleTabStack, SizeInWeight, SnapToAdjacentPanes, SplitAsWide, SplitBorders, SplitWithTabsEqual, StackedWithDocumentsOnBottom, TilePreviously, TopBottomAndMiddle, TraditionalDocking, UseGroupLocationHint, VS2005, VertSplitHTab, VisualStudio, WithRootLayoutManager, XPTaskBarLayout, TiledWindows }
+    public enum DragWindowStyle { Default, Outline, OutlineWithIndicators, Full, LayeredWindow, LayeredWindowWithIndicators, Aero, AeroDockWindowAndPane, AlphaBlend, BackgroundTransparentNoCaption, BehindControl, Caption, Classic, Complex, GhostCaptionAndImage, GhostedWindowWithOutline, ImmediateDock, ImmediateDrag, LayeredAndCaption, LayeredSemiTransparent, LayeredShadowed, LiveDockAndSiblingPreviews, LiveFloatingWindow, LiveIndicators, LiveWindows, LiveWithoutAlphaBlendForm, MiniWindow, MinimumOpacity, OpaqueWhileDocked, PanesWithTransparency, SemiTransparent, SemiTransparentWindow, ShowPaneContents, Simple, SimpleTransparent, SimpleWindow, SingleWindow, SmallCaptionOnly, SmallCaptionWithImageAndText, SmoothRectangularDotted, SmoothRectangularOutline, SolidOpacity, SolidTransparent, SolidWindowNoOpacity, SplitWindow, SquareEdgesTransparent, StandardDisplay, TabbedPaneFull, ToolWindow, TranslucentBlend, TranslucentComplex, TranslucentDragWindow, TranslucentImage, TransparentFullContent, TransparentLayeredWindow, TransparentUI, TransparentWindow, TransparentWithoutOpacity, WindowOnly, WindowOutline, WindowPreview, WindowRegion, WindowsForm, WindowsFormsTransparent, WindowsVista, ImmediateDockIndicators }
     public enum CaptionStyle { Default, Normal, AllText, VisualStudio2005, Office2007, Auto, Automatic, BeforeButtons, CaptionAndPinButton, ClientArea, Dynamic, Dynamic_VisualStudio2005, ExplorerBar, ForegroundImages, GroupPane, HeaderAndCaption, Hidden, Hide, Horizontal, Large, LeftAligned, LeftAlignedText, Medium, Near, None, OfficeXP, Property, ShortSmooth, ShowActionButtons, ShowText, Show_Close_And_Pin_Buttons, Small, SmallHidden, SmallHorizontal, SmallText, SmallTextAndClose, SmallTitleBarWithResizableButtons, SmallWithoutButtons, SmartText, SmartWithText, Tabs, TextAlignLeft, ToolWindow, Top, VS2005, VS2005_Office2007, Vertical, VerticalSmart, VistaOutlook, VisualStudio, VisualStudio2008, WindowsXP, XP }
     public enum AnimationSpeed { StandardSpeed, VerySlow, Slow, Fast, VeryFast, Instant, Faster, Fastest, FiftyMilliseconds, Greased, Immediate, Lightning, Medium, Slowest, Speed10, StandardSpeedPlus10, StandardSpeedPlus5, Super, T200MilliSec, UltraFast, UltraFastAnimation, UltraFastSpeed, UltraSlow, UseVistaAnimationStyle, VeryFastAnimation }
 
@@ -258,11 +258,11 @@ namespace Infragistics.Win.UltraWinDock
 
     /// <summary>The host-side panel of a dock area (designer-placed); holds the DockableWindows of its panes.</summary>
     [ToolboxItem(false)]
-    public class WindowDockingArea : Panel
+    public class WindowDockingArea : ManagedContainerControlBase
     {
         // The element of the area; its children are the elements of the panes shown in it.
         private UIElement controlElement;
-        public UltraDockManager Owner { get; set; }
+        public new UltraDockManager Owner { get { return base.Owner as UltraDockManager; } set { base.Owner = value; } }
 
         protected override void OnLayout(LayoutEventArgs levent)
         {
@@ -279,11 +279,11 @@ namespace Infragistics.Win.UltraWinDock
 
     /// <summary>The window (designer-placed) that shows one pane's control.</summary>
     [ToolboxItem(false)]
-    public class DockableWindow : Panel
+    public class DockableWindow : ManagedContainerControlBase
     {
         // The element of the window; holds the element of its pane.
         private DockableWindowUIElement controlElement;
-        public UltraDockManager Owner { get; set; }
+        public new UltraDockManager Owner { get { return base.Owner as UltraDockManager; } set { base.Owner = value; } }
 
         /// <summary>The pane whose control this window holds.</summary>
         public DockableControlPane Pane
@@ -308,10 +308,10 @@ namespace Infragistics.Win.UltraWinDock
 
     /// <summary>The flyout (designer-placed) that shows an unpinned pane.</summary>
     [ToolboxItem(false)]
-    public class AutoHideControl : Panel
+    public class AutoHideControl : ManagedContainerControlBase
     {
         public AutoHideControl() { Visible = false; }
-        public UltraDockManager Owner { get; set; }
+        public new UltraDockManager Owner { get { return base.Owner as UltraDockManager; } set { base.Owner = value; } }
     }
 
     /// <summary>The element of a pane.</summary>

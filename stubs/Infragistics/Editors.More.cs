@@ -342,7 +342,7 @@ namespace Infragistics.Win.UltraWinEditors
     /// <summary>Settings the grid gives an editor it hosts.</summary>
     public class DefaultEditorOwnerSettings
     {
-        public ValueList ValueList { get; set; }
+        public IValueList ValueList { get; set; }
         public Type DataType { get; set; }
         public string MaskInput { get; set; }
         public string Format { get; set; }

@@ -215,6 +215,8 @@ namespace Infragistics.Win.UltraWinGrid
         public SummaryDisplayAreas SummaryDisplayArea { get; set; } = SummaryDisplayAreas.Default;
         public AllowRowSummaries AllowRowSummaries { get; set; }
         public DefaultableBoolean SummaryFooterCaptionVisible { get; set; }
+        /// <summary>Resets CellClickAction to its default.</summary>
+        public void ResetCellClickAction() { CellClickAction = CellClickAction.Default; }
     }
 
     public partial class UltraGridBand
@@ -274,6 +276,8 @@ namespace Infragistics.Win.UltraWinGrid
         }
         private bool lockedWidth;
         public CellDisplayStyle CellDisplayStyle { get; set; }
+        /// <summary>Whether a multi-line cell of the column shows a vertical scroll bar.</summary>
+        public bool VertScrollBar { get; set; }
     }
 
     public partial class UltraGridCell

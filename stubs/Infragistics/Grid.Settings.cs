@@ -251,6 +251,8 @@ namespace Infragistics.Win.UltraWinGrid
         public CardScrollbars CardScrollbars { get; set; }
         /// <summary>Width of the card view's label column (kept; the stand-in grid shows no cards).</summary>
         public int LabelWidth { get; set; }
+        /// <summary>Whether each card shows a caption row (kept).</summary>
+        public bool ShowCaption { get; set; } = true;
     }
 
     public partial class UltraGridBand

@@ -485,6 +485,9 @@ namespace Infragistics.Win.UltraWinGrid
 
         void ISupportInitialize.BeginInit() { initializing++; }
         void ISupportInitialize.EndInit() { if (--initializing <= 0) { initializing = 0; ApplyLayout(); } }
+        /// <summary>Holds layout work until EndInit (as ISupportInitialize).</summary>
+        public void BeginInit() { ((ISupportInitialize)this).BeginInit(); }
+        public void EndInit() { ((ISupportInitialize)this).EndInit(); }
 
         protected override void OnCreateControl()
         {
@@ -715,6 +718,8 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow this[int index] { get { return grid.WrapRow(grid.DataRows.ElementAt(index)); } }
         public UltraGridBand Band { get { return grid.DisplayLayout.Bands.EnsureBand0(); } }
         public int VisibleRowCount { get { return grid.DataRows.Count(r => r.Visible); } }
+        /// <summary>The height of the area the rows take: the header plus the visible rows.</summary>
+        public int CardAreaHeight { get { return grid.GridView.ColumnHeadersHeight + grid.DataRows.Where(r => r.Visible).Sum(r => r.Height); } }
         public UltraGridRow[] All { get { return this.ToArray(); } }
 
         /// <summary>The visible row at a position counted among visible rows only, or null.</summary>
@@ -762,6 +767,8 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow Current { get { return rows[position]; } }
         object IEnumerator.Current { get { return Current; } }
         public bool MoveNext() { return ++position < rows.Count; }
+        /// <summary>The enumerator itself, so a For Each can run over it.</summary>
+        public RowEnumerator GetEnumerator() { return this; }
         public void Reset() { position = -1; }
         public void Dispose() { }
     }

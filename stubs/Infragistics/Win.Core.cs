@@ -228,6 +228,7 @@ namespace Infragistics.Win
         public void RemoveAt(int index) { InternalRemove(items[index]); }
         public void Clear() { InternalClear(); }
         public void Insert(int index, ValueListItem item) { items.Insert(index, item); OnItemAdded(item); }
+        public ValueListItem Insert(int index, object dataValue, string displayText) { ValueListItem item = new ValueListItem(dataValue, displayText); Insert(index, item); return item; }
         public void AddRange(ValueListItem[] items) { foreach (ValueListItem item in items) Add(item); }
         protected override void OnItemAdded(ValueListItem item) { base.OnItemAdded(item); owner?.OnItemsChanged(); }
         protected override void OnItemRemoved(ValueListItem item) { base.OnItemRemoved(item); owner?.OnItemsChanged(); }

@@ -31,8 +31,17 @@ Partial Public Class AddModifyDisplayControl
             ColumnName = p_columnKey
             Values = p_values
         End Sub
+        Public Sub New(ByVal p_columnKey As String, ByVal p_values As ValueList, ByVal p_dropdownTable As DataTable, ByVal p_modelState As Unique.Utilities.ModelState)
+            Me.New(p_columnKey, p_values)
+            DropdownDataTable = p_dropdownTable
+            ModelState = p_modelState
+        End Sub
         Public ReadOnly Property ColumnName As String
         Public ReadOnly Property Values As ValueList
+        ''' <summary>The table the list was built from; rows a handler adds to it are put in the list.</summary>
+        Public ReadOnly Property DropdownDataTable As DataTable
+        ''' <summary>The model state the list came with (the handler's drop-down load, else the record's).</summary>
+        Public ReadOnly Property ModelState As Unique.Utilities.ModelState
     End Class
 
     Public Event GridAfterCellUpdate(ByVal e As CellEventArgs)
@@ -173,6 +182,16 @@ Partial Public Class AddModifyDisplayControl
         End Get
     End Property
 
+    ''' <summary>True when the field cannot be edited: the whole record is read-only, or the field's cell does not allow editing (a field not shown counts as read-only).</summary>
+    Public ReadOnly Property IsReadOnly(ByVal fieldName As String) As Boolean
+        Get
+            If m_isReadOnly Then Return True
+            Dim cell As UltraGridCell = GridCell(fieldName)
+            If cell Is Nothing Then Return True
+            Return cell.Column.CellActivation <> Activation.AllowEdit
+        End Get
+    End Property
+
     ''' <summary>True when the user changed the record; updateData first commits the edit in progress to the record.</summary>
     Public ReadOnly Property HasChanges(ByVal updateData As Boolean) As Boolean
         Get
@@ -309,12 +328,14 @@ Partial Public Class AddModifyDisplayControl
 
 #Region "Loading"
 
-    ''' <summary>Shows the record of a loaded ModelState (its DataSet, table tableIndex).</summary>
-    Public Sub Initialize(ByVal p_modelState As Unique.Utilities.ModelState, Optional ByVal tableIndex As Integer = 0, Optional ByVal displayTable As DataTable = Nothing)
+    ''' <summary>Shows the record of a loaded ModelState (its DataSet, table tableIndex); False when the load failed or brought no such table.</summary>
+    Public Function Initialize(ByVal p_modelState As Unique.Utilities.ModelState, Optional ByVal tableIndex As Integer = 0, Optional ByVal displayTable As DataTable = Nothing) As Boolean
         m_modelState = p_modelState
         m_displayTable = displayTable
-        Bind(If(p_modelState Is Nothing, Nothing, TryCast(p_modelState.HashTable("DataSet"), DataSet)), tableIndex)
-    End Sub
+        Dim ds As DataSet = If(p_modelState Is Nothing, Nothing, TryCast(p_modelState.HashTable("DataSet"), DataSet))
+        Bind(ds, tableIndex)
+        Return p_modelState IsNot Nothing AndAlso p_modelState.Exception Is Nothing AndAlso ds IsNot Nothing AndAlso tableIndex >= 0 AndAlso tableIndex < ds.Tables.Count
+    End Function
 
     ''' <summary>Shows the record of a loaded ModelState; deleteActionKey deletes it.</summary>
     Public Sub Initialize(ByVal p_modelState As Unique.Utilities.ModelState, ByVal deleteActionKey As String)
@@ -573,15 +594,21 @@ Partial Public Class AddModifyDisplayControl
         RaiseEvent BeforeDropdownLoaded(Me, before)
         If before.Cancel Then Exit Sub
         Dim values As ValueList = TryCast(cell.Column.ValueList, ValueList)
+        Dim tableName As String = Displays.DropDownTableName(fieldName)
+        Dim table As DataTable = If(m_displayData IsNot Nothing AndAlso m_displayData.Tables.Contains(tableName), m_displayData.Tables(tableName), Nothing)
+        Dim loadState As Unique.Utilities.ModelState = m_modelState
         If before.Handled Then
-            values = Displays.BuildDropdownFromDataTable(TryCast(before.DropdownLoadModelState.HashTable("DropDownSet"), DataTable))
+            loadState = before.DropdownLoadModelState
+            table = TryCast(loadState.HashTable("DropDownSet"), DataTable)
+            values = Displays.BuildDropdownFromDataTable(table)
             cell.Column.ValueList = values
         ElseIf values Is Nothing OrElse forceReload Then
-            Dim tableName As String = Displays.DropDownTableName(fieldName)
-            values = Displays.BuildDropdownFromDataTable(If(m_displayData IsNot Nothing AndAlso m_displayData.Tables.Contains(tableName), m_displayData.Tables(tableName), Nothing))
+            values = Displays.BuildDropdownFromDataTable(table)
             cell.Column.ValueList = values
         End If
-        RaiseEvent AfterDropdownLoaded(Me, New AfterDropdownLoadedEventArgs(fieldName, values))
+        Dim rowCount As Integer = If(table Is Nothing, 0, table.Rows.Count)
+        RaiseEvent AfterDropdownLoaded(Me, New AfterDropdownLoadedEventArgs(fieldName, values, table, loadState))
+        If table IsNot Nothing AndAlso table.Rows.Count <> rowCount Then cell.Column.ValueList = Displays.BuildDropdownFromDataTable(table)
     End Sub
 
     Public Sub LoadDropDown(ByVal cell As UltraGridCell, ByVal forceReload As Boolean)

@@ -28,6 +28,11 @@ Public Class CAIRSActionBaseMenu
     ''' <summary>The actions, set by the form after InitializeComponent.</summary>
     Protected m_actions As New List(Of ActionHelper)
     Private WithEvents lvActions As ListView
+    ''' <summary>
+    ''' The panel the action list fills; a form may add an option of its actions to it (e.g. a check
+    ''' box in a corner), which then shows above the list.
+    ''' </summary>
+    Protected WithEvents SubMenuPanel As Panel
     Private ReadOnly m_images As New ImageList With {.ImageSize = New Size(24, 24), .ColorDepth = ColorDepth.Depth32Bit}
 
     Public Sub New()
@@ -37,7 +42,9 @@ Public Class CAIRSActionBaseMenu
     Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
         MyBase.New(e)
         lvActions = New ListView With {.Name = "lvActions", .Dock = DockStyle.Fill, .View = View.Tile, .TileSize = New Size(420, 48), .LargeImageList = m_images, .MultiSelect = False}
-        Me.Controls.Add(lvActions)
+        SubMenuPanel = New Panel With {.Name = "SubMenuPanel", .Dock = DockStyle.Fill}
+        SubMenuPanel.Controls.Add(lvActions)
+        Me.Controls.Add(SubMenuPanel)
     End Sub
 
     Public ReadOnly Property ActionHelperList As List(Of ActionHelper)
@@ -126,6 +133,10 @@ Public Class CAIRSActionBaseMenu
         Dim helper As ActionHelper = m_actions.FirstOrDefault(Function(h) h.ActionItem.Key = modelAction.ActionKey)
         Return FrmGenericListMain.NewReportView(If(helper Is Nothing, modelAction.ActionKey, helper.Name))
     End Function
+
+    Private Sub SubMenuPanel_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles SubMenuPanel.ControlAdded
+        If e.Control IsNot lvActions Then e.Control.BringToFront()
+    End Sub
 
     Private Sub lvActions_ItemActivate(ByVal sender As Object, ByVal e As EventArgs) Handles lvActions.ItemActivate
         If lvActions.SelectedItems.Count = 0 Then Exit Sub

@@ -214,6 +214,10 @@ Partial Public Class CAIRSMenuForm
 
     ''' <summary>A view picked in the menu's view group is shown on this form.</summary>
     Private Sub MenuModel_ReportActionClicked(ByVal sender As Object, ByVal e As ReportActionArgs)
+        If (e.Action = Unique.CAIRS.WPF.Areas.Reporting.Action.GenerateReport OrElse e.Action = Unique.CAIRS.WPF.Areas.Reporting.Action.ReturnToPrimary) AndAlso TypeOf Me Is IGlobalReportForm Then
+            DirectCast(Me, IGlobalReportForm).ReportActionClicked(sender, e)
+            Exit Sub
+        End If
         If e.Action <> Unique.CAIRS.WPF.Areas.Reporting.Action.GenerateView OrElse e.View Is Nothing Then Exit Sub
         Try
             ChangeView(e.View.Key)

@@ -354,6 +354,18 @@ Public Class CAIRSMenuListForm
         Return Nothing
     End Function
 
+    ''' <summary>A new, empty list of menu security limits (for GetMenuSecurityMetadata overrides).</summary>
+    Protected Shared Function CreateMenuSecurityMetadataList() As List(Of Unique.Meta.Menu.SecurityMenuLimitAssociation)
+        Return New List(Of Unique.Meta.Menu.SecurityMenuLimitAssociation)
+    End Function
+
+    ''' <summary>Adds a new menu security limit to the list and returns it, to be filled in by the caller.</summary>
+    Protected Shared Function AddNewMenuSecurityMetadataItem(ByVal list As List(Of Unique.Meta.Menu.SecurityMenuLimitAssociation)) As Unique.Meta.Menu.SecurityMenuLimitAssociation
+        Dim item As New Unique.Meta.Menu.SecurityMenuLimitAssociation
+        list.Add(item)
+        Return item
+    End Function
+
     ''' <summary>Whether the list offers adding a record: its settings name an insert action the user may run.</summary>
     Public Overridable ReadOnly Property AddSupported As Boolean
         Get
@@ -377,6 +389,19 @@ Public Class CAIRSMenuListForm
     ''' a list that is no menu of its own turns it off.
     ''' </summary>
     Public Property ShouldGenerateMenuItem As Boolean = True
+
+    ''' <summary>
+    ''' The list as last loaded: a copy of its list model state with the loaded rows under
+    ''' "DataSet" (Nothing before the list was given its action).
+    ''' </summary>
+    Public Overridable ReadOnly Property CurrentModelState As Unique.Utilities.ModelState
+        Get
+            If grdPickList.OriginalModelState Is Nothing Then Return Nothing
+            Dim model As Unique.Utilities.ModelState = grdPickList.OriginalModelState.ShallowCopy()
+            model.HashTable("DataSet") = grdPickList.GridDataset
+            Return model
+        End Get
+    End Property
 
     ''' <summary>How many rows are selected in the list's grid.</summary>
     Protected Function SelectedRowsInGrid() As Integer

@@ -79,6 +79,16 @@ Public Class CAIRSMenuTreeForm
     ''' </summary>
     Public Property HideAdvancedOptions As Boolean
 
+    ''' <summary>The tree's list as last loaded: its primary band's model state with the tree's rows under "DataSet".</summary>
+    Public Overrides ReadOnly Property CurrentModelState As ModelState
+        Get
+            If m_treeController?.PrimaryBand?.InitialModelState Is Nothing Then Return Nothing
+            Dim model As ModelState = m_treeController.PrimaryBand.InitialModelState.ShallowCopy()
+            model.HashTable("DataSet") = m_treeController.PrimaryDataSet
+            Return model
+        End Get
+    End Property
+
     Public Overrides ReadOnly Property IncludeBasicView As Boolean
         Get
             Return False

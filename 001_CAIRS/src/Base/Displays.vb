@@ -234,7 +234,7 @@ Partial Public NotInheritable Class Displays
     End Sub
 
     ''' <summary>Formats band bandIndex of the grid from table tableIndex of the DataSet (see the other overload); the base formatting does not use sortKey.</summary>
-    Public Sub SetExtendedProperties(ByVal ds As DataSet, ByVal grid As UltraGrid, ByVal allowEdit As Boolean, ByVal tableIndex As Integer, ByVal useCardView As Boolean, Optional ByVal sortKey As String = Nothing, Optional ByVal bandIndex As Integer = 0)
+    Public Sub SetExtendedProperties(ByVal ds As DataSet, ByVal grid As UltraGrid, Optional ByVal allowEdit As Boolean = False, Optional ByVal tableIndex As Integer = 0, Optional ByVal useCardView As Boolean = False, Optional ByVal sortKey As String = Nothing, Optional ByVal bandIndex As Integer = 0)
         If bandIndex >= grid.DisplayLayout.Bands.Count Then Exit Sub
         SetExtendedProperties(ds, grid.DisplayLayout.Bands(bandIndex), grid, allowEdit, tableIndex, useCardView, Nothing)
     End Sub

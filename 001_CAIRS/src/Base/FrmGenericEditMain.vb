@@ -136,6 +136,16 @@ Partial Public Class FrmGenericEditMain
     End Function
 
     ''' <summary>
+    ''' As above; with alwaysSave the form is saved even when it reports no changes (a sub form
+    ''' whose rows belong to the record just saved).
+    ''' </summary>
+    Protected Function SaveStandardDataForm(ByVal frm As IStandardDataForm, ByVal alwaysSave As Boolean) As Boolean
+        If frm Is Nothing Then Return True
+        If Not alwaysSave AndAlso Not frm.HasChanges Then Return True
+        Return frm.SaveData()
+    End Function
+
+    ''' <summary>
     ''' A field of the record shown, by column name (Nothing before the details are loaded);
     ''' setting it changes the field in the details form.
     ''' </summary>
@@ -413,6 +423,11 @@ Partial Public Class FrmGenericEditMain
         ShowDetails_HighlightDefaultTool()
     End Sub
 
+    ''' <summary>Runs after a form's own ShowDetails showed its details: the details button of the ribbon is checked.</summary>
+    Protected Sub AfterShowDetails(ByVal savePreference As Boolean)
+        ShowDetails_HighlightDefaultTool()
+    End Sub
+
     ''' <summary>Checks the ribbon's details button (the view the window opens with).</summary>
     Protected Sub ShowDetails_HighlightDefaultTool()
         Dim detailsKey As String = m_Toolbar.SettingsToolHelper.ViewDetailsStateToolKey
@@ -630,6 +645,19 @@ Partial Public Class FrmGenericEditMain
         EnableRibbonActionsByGroup(m_Toolbar, groupCaption, enabled)
     End Sub
 
+    ''' <summary>Enables or disables the tools of one ribbon group, except the tools whose keys are listed.</summary>
+    Public Sub EnableRibbonActionsByGroup(ByVal groupCaption As String, ByVal enabled As Boolean, ByVal exceptToolKeys As String())
+        For Each tab As Infragistics.Win.UltraWinToolbars.RibbonTab In m_Toolbar.UltraToolbarsManager1.Ribbon.Tabs
+            For Each group As Infragistics.Win.UltraWinToolbars.RibbonGroup In tab.Groups
+                If group.Caption <> groupCaption AndAlso group.Key <> groupCaption Then Continue For
+                For Each tool As Infragistics.Win.UltraWinToolbars.ToolBase In group.Tools
+                    If exceptToolKeys IsNot Nothing AndAlso Array.IndexOf(exceptToolKeys, tool.Key) >= 0 Then Continue For
+                    tool.SharedProps.Enabled = enabled
+                Next
+            Next
+        Next
+    End Sub
+
     Public Sub EnableRibbonActionsByGroup(ByVal toolbar As UltraToolbar, ByVal groupCaption As String, ByVal enabled As Boolean)
         EnableRibbonActionsByGroup(toolbar.UltraToolbarsManager1, groupCaption, enabled)
     End Sub
@@ -639,6 +667,19 @@ Partial Public Class FrmGenericEditMain
             For Each group As Infragistics.Win.UltraWinToolbars.RibbonGroup In tab.Groups
                 If group.Caption <> groupCaption AndAlso group.Key <> groupCaption Then Continue For
                 For Each tool As Infragistics.Win.UltraWinToolbars.ToolBase In group.Tools
+                    tool.SharedProps.Enabled = enabled
+                Next
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Enables or disables the tools of one ribbon group except the tool with the given key.</summary>
+    Public Sub EnableRibbonActionsByGroup(ByVal toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal groupCaption As String, ByVal enabled As Boolean, ByVal exceptToolKey As String)
+        For Each tab As Infragistics.Win.UltraWinToolbars.RibbonTab In toolbarsManager.Ribbon.Tabs
+            For Each group As Infragistics.Win.UltraWinToolbars.RibbonGroup In tab.Groups
+                If group.Caption <> groupCaption AndAlso group.Key <> groupCaption Then Continue For
+                For Each tool As Infragistics.Win.UltraWinToolbars.ToolBase In group.Tools
+                    If tool.Key = exceptToolKey Then Continue For
                     tool.SharedProps.Enabled = enabled
                 Next
             Next

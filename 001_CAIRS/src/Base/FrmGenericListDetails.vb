@@ -18,10 +18,11 @@ Public Class FrmGenericListDetails
     Public Event TreeControllerCreated(ByVal treeController As UniqueGridTreeController)
     ''' <summary>A row was added to the list's tree (the owner fills in e.g. the parent record's GUID).</summary>
     Public Event AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs)
+    Public Event BeforeCellUpdated(ByVal sender As Object, ByVal e As UniqueGridTreeController.BeforeCellUpdateEventArgs)
 
     Protected m_actionSet As UniqueActionSet
     Protected WithEvents m_treeController As UniqueGridTreeController
-    Protected allowEdit As Boolean
+    Protected Friend allowEdit As Boolean
     Private ReadOnly m_showSearch As Boolean
     Private m_searchGuid As Guid
     Private m_customParameters As List(Of UniqueModelStateItem)
@@ -315,6 +316,10 @@ Public Class FrmGenericListDetails
 
     Private Sub m_treeController_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
         RaiseEvent AfterRowAdded(sender, e)
+    End Sub
+
+    Private Sub m_treeController_BeforeCellUpdate(ByVal sender As Object, ByVal e As UniqueGridTreeController.BeforeCellUpdateEventArgs) Handles m_treeController.BeforeCellUpdate
+        RaiseEvent BeforeCellUpdated(sender, e)
     End Sub
 
     Private Sub m_treeController_DoubleClickRow(ByVal sender As Object, ByVal e As UniqueGridTreeController.DoubleClickRowEventArgs) Handles m_treeController.DoubleClickRow

@@ -16,11 +16,11 @@ Public Class SourceDataUtil
         Select Case BulkChangeProperties.SourceData.SourceType
             Case SourceType.Excel
                 Return GetExcelColumnNames()
-            Case SourceType.TabDelimetedText
+            Case SourceType.TabDelimited
                 Return GetTabDelimitedColumnNames()
-            Case SourceType.CommaDelimitedText
+            Case SourceType.CSV
                 Return GetCSVColumnNames()
-            Case SourceType.SQLServer
+            Case SourceType.SQL
                 Return GetSQLColumnNames()
         End Select
         Return Nothing

@@ -498,6 +498,18 @@ Public Class TabListManager
         End Get
     End Property
 
+    ''' <summary>
+    ''' The record with this GUID was added or changed in the list and not saved yet (False when the
+    ''' list holds no such row).
+    ''' </summary>
+    Protected ReadOnly Property HasChanges(ByVal recordGuid As Guid) As Boolean
+        Get
+            Dim dt As System.Data.DataTable = Me.DataSetForList.Tables(0)
+            Dim drFound As System.Data.DataRow() = dt.Select(Unique.Utilities.ADOMod.SQLExpr(Unique.CoreBase.DataModelKey.Record.GUID, recordGuid.ToString, True, "=", False, "", True))
+            Return drFound.Any(Function(row) row.RowState <> System.Data.DataRowState.Unchanged)
+        End Get
+    End Property
+
     Public Overridable Function NewRecord() As Boolean
         EditRecord(Guid.Empty)
     End Function

@@ -53,7 +53,7 @@ Public Class AddFilesToInvoice
         ' Loads templates for this vendor plus those with no vendor. An empty vendor GUID loads
         ' all templates.
         If vendorGuid <> Guid.Empty Then
-            Dim group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.ExactContains)
+            Dim group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.OR)
             Dim templateVendorColName As String = VendorMediaImportTemplate.Fields.VendorGUID.ToString
             group.AddItemToSearch(New Unique.Utilities.Search.Item(templateVendorColName, "=", vendorGuid, Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             group.AddItemToSearch(New Unique.Utilities.Search.Item(templateVendorColName, " IS ", DBNull.Value, Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))

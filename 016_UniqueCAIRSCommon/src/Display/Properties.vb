@@ -331,6 +331,19 @@ Namespace Display
         ''' <summary>
         ''' All overloads come down to a column name, so the three forms agree for the same column.
         ''' </summary>
+        ''' <summary>
+        ''' Handler of a dropdown definition's UseDataStructureItem: adds to the dropdown table the
+        ''' columns of the definition (Schema.Customization.DropdownTableStandard) it lacks, with the
+        ''' definition's types.
+        ''' </summary>
+        Public Shared Sub DropdownTableUseDataStructureItem(ByVal sender As Object, ByVal dtDropdown As Data.DataTable)
+            Dim definition As Schema.Customization.DropdownTableStandard = TryCast(sender, Schema.Customization.DropdownTableStandard)
+            If definition Is Nothing OrElse dtDropdown Is Nothing Then Exit Sub
+            For Each field As Unique.Utilities.DBField In definition.DataFields
+                If Not dtDropdown.Columns.Contains(field.PermName) Then dtDropdown.Columns.Add(field.PermName, field.DataType)
+            Next
+        End Sub
+
         Public Shared Function DropDownTableName(columnName As String) As String
 
             Return Unique.CoreBase.Binding.ADONet.Properties.DropDownTableName(columnName)

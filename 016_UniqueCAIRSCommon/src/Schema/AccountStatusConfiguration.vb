@@ -39,6 +39,10 @@ Partial Public Class AccountStatusConfiguration
         ''' </summary>
         <DropdownManager(GetType(workFlowMainDropDownManger))>
         WorkFlowGUID
+        ''' <summary>
+        ''' The display options of the menu entry the record was added from (FrmAccountStatusConfigListMain).
+        ''' </summary>
+        FormDisplayOptions
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -72,6 +76,7 @@ Partial Public Class AccountStatusConfiguration
         m_DbFields.Add(New DBField(TableName, Fields.Work_Order_Description.ToString, False, GetType(String), , , , , , "The description to add to a work order that is generated for this type of status change."))
         ' Required, so every configuration must state whether the default actions are skipped.
         m_DbFields.Add(New DBField(TableName, Fields.Override_Default_Actions.ToString, True, GetType(Boolean), , , , , , "Determines whether the default actions that cairs.net normally performs are overridden (are not performed) for this type of status change."))
+        m_DbFields.Add(New DBField(TableName, Fields.FormDisplayOptions.ToString, False, GetType(Long), , , , , , "The display options of the menu entry the record was added from."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields

@@ -73,6 +73,16 @@ Namespace Schema
 						required:=True,
 						p_dataType:=GetType(String),
 						p_fieldDefaultValue:=DbFieldDefault.Hide))
+			' The action class and the interface group (SecurityObjectType) of a group row, and one flag per
+			' operation the interface defines (empty where it defines none): the grid of the profile's
+			' action security (001 FrmProfileMenuActionListDetail).
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.RootAction.ToString, required:=True, p_dataType:=GetType(String), p_fieldDefaultValue:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Group_Type.ToString, required:=True, p_dataType:=GetType(Integer), p_fieldDefaultValue:=DbFieldDefault.Hide))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Allow_List.ToString, False, GetType(Boolean)))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Allow_Select.ToString, False, GetType(Boolean)))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Allow_Update.ToString, False, GetType(Boolean)))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Allow_Add.ToString, False, GetType(Boolean)))
+			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Allow_Delete.ToString, False, GetType(Boolean)))
 			m_DbFields.Add(New DBField(String.Empty, Table.ActionSecurity.Fields.Full_Menu_Path_and_Name.ToString,
 						required:=True, p_dataType:=GetType(String),
 						p_fieldDefaultValue:=DbFieldDefault.Hide))

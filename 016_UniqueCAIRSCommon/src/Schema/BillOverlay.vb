@@ -95,6 +95,11 @@ Partial Public Class BillOverlay
         BottomPosition
         RightPosition
         image_type
+        ' Named by the client's overlay preview (001 FrmBillOverlayMain.DoPreview): the text's font style and color.
+        Bold
+        Italic
+        Underline
+        Color
     End Enum
 
 #End Region '/Fields
@@ -188,6 +193,10 @@ Partial Public Class BillOverlay
         m_DbFields.Add(New DBField(Me.TableName, Fields.BottomPosition.ToString, False, GetType(Decimal), , , , , , "The bottom position of the element."))
         m_DbFields.Add(New DBField(Me.TableName, Fields.RightPosition.ToString, False, GetType(Decimal), , , , , , "The right position of the element."))
         m_DbFields.Add(New DBField(Me.TableName, Fields.image_type.ToString, False, GetType(Short), , , , , , "The image type of the element."))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.Bold.ToString, False, GetType(Boolean), , , , , , "Whether the element's text is bold."))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.Italic.ToString, False, GetType(Boolean), , , , , , "Whether the element's text is italic."))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.Underline.ToString, False, GetType(Boolean), , , , , , "Whether the element's text is underlined."))
+        m_DbFields.Add(New DBField(Me.TableName, Fields.Color.ToString, False, GetType(Integer), , , , , , "The ARGB color of the element's text."))
 
         Return Me.m_DbFields
     End Function

@@ -121,6 +121,15 @@ Partial Public Class BilledHistory
         m_DbFields.Add(New DBField(TableName, Fields.UniqueCreatedDate.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "The date and time this bill record was created."))
         m_DbFields.Add(New DBField(TableName, Fields.VendorChargesDue.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the vendor charges due amount of this bill."))
         m_DbFields.Add(New DBField(TableName, Fields.VendorCreditsDue.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the vendor credits due amount of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.PrintedOn.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date the bill was printed (empty: not printed yet)."))
+        m_DbFields.Add(New DBField(TableName, Fields.DeliveredOn.ToString, False, GetType(DateTime), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the date the bill was delivered (empty: not delivered yet)."))
+        m_DbFields.Add(New DBField(TableName, Fields.AdjustedCurrentBalance.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the account balance of this bill after adjustments."))
+        m_DbFields.Add(New DBField(TableName, Fields.AmountNotPaid.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the part of the balance not yet paid."))
+        m_DbFields.Add(New DBField(TableName, Fields.PastDueNotPaid.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the past-due amount not yet paid."))
+        m_DbFields.Add(New DBField(TableName, Fields.OneTimeChargesTax.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the tax on this bill's one-time charges."))
+        m_DbFields.Add(New DBField(TableName, Fields.RecurringChargesTax.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the tax on this bill's recurring charges."))
+        m_DbFields.Add(New DBField(TableName, Fields.OneTimeNotPaid.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the one-time charges not yet paid."))
+        m_DbFields.Add(New DBField(TableName, Fields.RecurringNotPaid.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the recurring charges not yet paid."))
 
         Return m_DbFields
     End Function
@@ -264,6 +273,17 @@ Partial Public Class BilledHistory
         UniqueCreatedDate
         VendorChargesDue
         VendorCreditsDue
+        ' Named by the client's bill delivery manager (001 FrmBillDeliveryManagerList*): when the bill was printed / delivered.
+        PrintedOn
+        DeliveredOn
+        ' Named by the client's account bill control (001 AccountBillDetailControl) for the selected bill's totals.
+        AdjustedCurrentBalance
+        AmountNotPaid
+        PastDueNotPaid
+        OneTimeChargesTax
+        RecurringChargesTax
+        OneTimeNotPaid
+        RecurringNotPaid
     End Enum
 
 

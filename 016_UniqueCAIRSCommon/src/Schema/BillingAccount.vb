@@ -63,6 +63,12 @@ Namespace Schema
             VoiceMessage
             ' Named by the client's set management (ConfiguredSetDevice device fields); nullable, session-8 ruling.
             DialoutCode
+            ' Named by the client's fiscal year window (001 FrmFiscalYearDetail), which sets them on each account it adds.
+            AccountActiveIndicator
+            AccountLastActivityDateTime
+            NonBillableWorkDate
+            VacationDate
+            DirectSupportDate
         End Enum
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -124,6 +130,9 @@ Namespace Schema
             ' BillingPeriod loads the cycle plan of the billing (customer payable) accounts.
             Customer_Payable = 0
             MF = 1
+            ' Named by the client's account bill control (001 AccountBillDetailControl); next free values.
+            FundingProviders = 26
+            Carrier = 27
         End Enum
 
         ''' <summary>
@@ -213,6 +222,12 @@ Namespace Schema
 
             ' Named by the client's set management (ConfiguredSetDevice device fields); nullable, session-8 ruling.
             m_DbFields.Add(New DBField(TableName, Fields.DialoutCode.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Dialout Code of the billing account (named by the client's set management)."))
+            ' Set by the client's fiscal year window on each account it adds (001 FrmFiscalYearDetail); nullable, session-8 ruling.
+            m_DbFields.Add(New DBField(TableName, Fields.AccountActiveIndicator.ToString, False, GetType(Byte), p_fieldDescription:="Whether the account is active (1) or not (0)."))
+            m_DbFields.Add(New DBField(TableName, Fields.AccountLastActivityDateTime.ToString, False, GetType(DateTime), p_fieldDescription:="The date and time of the account's last activity."))
+            m_DbFields.Add(New DBField(TableName, Fields.NonBillableWorkDate.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the account is used for non-billable work."))
+            m_DbFields.Add(New DBField(TableName, Fields.VacationDate.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the account is used for vacation time."))
+            m_DbFields.Add(New DBField(TableName, Fields.DirectSupportDate.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the account is used for direct support."))
             Return m_DbFields
         End Function
 

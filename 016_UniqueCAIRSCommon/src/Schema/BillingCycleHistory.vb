@@ -33,6 +33,8 @@ Public Class BillingCycleHistory
         Failed_On_Account
         AccountGroups
         LastUpdated
+        ' Named by the client's run-entire-bill dialog (001 FrmRunEntireBill), which sets 0 on a new run.
+        IsFullBill
     End Enum
     ''' <summary>
     ''' Stored in the Byte column Status. Only Not_Started is pinned to 0; the rest take 1, 2, 3 by
@@ -46,6 +48,9 @@ Public Class BillingCycleHistory
         Failed
         RolledBack
         Partially_Complete
+        ' Named by the client's bill execution status window (001 FrmBillExecutionStatus) as running states; next free values.
+        Preprocessing = 6
+        PostProcessing = 7
     End Enum
     ''' <summary>
     ''' Stored in the Byte column Start_Type, so AutoStart is 0 and ManualStart is 1. Appending is
@@ -110,6 +115,7 @@ Public Class BillingCycleHistory
         Me.m_DbFields.Add(New DBField(TableName, Fields.Failed_On_Account.ToString, False, GetType(String), 255, DbFieldDefault.Manual, , , , "If the process failed, then this is the account number that it failed on."))
         m_DbFields.Add(New DBField(TableName, Fields.AccountGroups.ToString, False, GetType(Byte), , , , , , "The number of account groups of the billing cycle run."))
         m_DbFields.Add(New DBField(TableName, Fields.LastUpdated.ToString, False, GetType(DateTime), , , , , , "The date and time the run was last updated."))
+        m_DbFields.Add(New DBField(TableName, Fields.IsFullBill.ToString, False, GetType(Byte), , , , , , "Whether the run bills every account in full (1) or not (0)."))
         Return Me.m_DbFields
     End Function
 

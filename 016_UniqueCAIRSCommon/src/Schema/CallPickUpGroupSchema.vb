@@ -47,6 +47,7 @@ Namespace Schema
             ' This is the only optional field, and it allows up to 255 characters.
             m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(String), 255, p_schemaRelationship:=Nothing, p_fieldDescription:="Provides a Description for the selected Call Pick Up Group."))
             m_DbFields.Add(New DBField(TableName, Fields.Pickup_Group_Number.ToString, False, GetType(String), 25, p_fieldDescription:="Pickup group number in the switch (named by the SwitchSyncNSetDeviceList view SQL)"))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchMODIFY.ToString, False, GetType(String), 255, p_fieldDescription:="The group's value for the switch modify script (named by the client's call pickup group delete)."))
             Return m_DbFields
         End Function
         Public ReadOnly Property DBFields() As Unique.Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
@@ -90,6 +91,8 @@ Namespace Schema
             Description
 
             Pickup_Group_Number
+            ' Named by the client's FrmCallPickupGroupDetail (the field the group's delete script is looked up by); nullable, session-8 ruling.
+            SwitchMODIFY
         End Enum
 #End Region
 

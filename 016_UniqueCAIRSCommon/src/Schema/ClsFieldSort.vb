@@ -102,6 +102,13 @@ Partial Public Class SwitchSyncKeyFeatureList
 		SwitchFeatureDTID
 		SwitchFeatureTypeID
 		fkmFeatureGUID
+		' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+		DN_Type
+		FKC
+		Key_Value
+		Port_Number
+		Relay_Rack
+		Switch_Relay_Rack
 	End Enum
 
 	''' <summary>
@@ -157,6 +164,13 @@ Partial Public Class SwitchSyncKeyFeatureList
 			.Add(New DBField(String.Empty, "NULL", Fields.SwitchFeatureDTID.ToString, GetType(String)))
 			.Add(New DBField(String.Empty, "NULL", Fields.SwitchFeatureTypeID.ToString, GetType(String)))
 			.Add(New DBField(String.Empty, "NULL", Fields.fkmFeatureGUID.ToString, GetType(Guid)))
+			' View columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+			.Add(New DBField(String.Empty, "NULL", Fields.DN_Type.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.FKC.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Key_Value.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Port_Number.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Relay_Rack.ToString, GetType(String)))
+			.Add(New DBField(String.Empty, "NULL", Fields.Switch_Relay_Rack.ToString, GetType(String)))
 		End With
 
 		Return m_DbFields

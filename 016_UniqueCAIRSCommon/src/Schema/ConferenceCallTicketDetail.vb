@@ -160,6 +160,9 @@ Partial Public Class ConferenceCallTicketDetail
         Connection_To_Requestor_Made_TimeStamp
         UTC_Connection_To_Requestor_Made_TimeStamp
         OperatorStationNumber
+        ' Names the client forms look up a grid column by (FrmTollTicketDockedDetail); no column of the table holds them, so the lookups find none.
+        NumberOfParticipants
+        ConferenceCallRoutingCodes
     End Enum
 
 #End Region

@@ -64,6 +64,14 @@ Namespace Schema
                 FieldCollection.Add(New DBField(Cpgm.TableName, Cpgm.Fn(CallPickUpGroupMember.Fields.CPU_Options),
                                                 Fields.CPU_Options.ToString, GetType(String)))
 
+                ' The button's line flags and comment come through the details view from SetButton.
+                FieldCollection.Add(New DBField(Sbd.ViewName, Sb.Fn(SetButton.Fields.Dialable), Fields.Dialable.ToString, GetType(Boolean)))
+                FieldCollection.Add(New DBField(Sbd.ViewName, Sb.Fn(SetButton.Fields.Answerable), Fields.Answerable.ToString, GetType(Boolean)))
+                FieldCollection.Add(New DBField(Sbd.ViewName, Sb.Fn(SetButton.Fields.DialOnly), Fields.DialOnly.ToString, GetType(Boolean)))
+                FieldCollection.Add(New DBField(Sbd.ViewName, Sb.Fn(SetButton.Fields.Hotline), Fields.Hotline.ToString, GetType(Boolean)))
+                FieldCollection.Add(New DBField(Sbd.ViewName, Sb.Fn(SetButton.Fields.PrimaryLineDevice), Fields.PrimaryLineDevice.ToString, GetType(Boolean)))
+                FieldCollection.Add(New DBField(Sbd.ViewName, Sb.Fn(SetButton.Fields.Comment), Fields.Comment.ToString, GetType(String)))
+
                 Return FieldCollection
 
             End Function
@@ -174,6 +182,12 @@ Namespace Schema
                 Intercom_Address
                 Call_Pickup_Name
                 CPU_Options
+                Dialable
+                Answerable
+                DialOnly
+                Hotline
+                PrimaryLineDevice
+                Comment
             End Enum
         End Class
 

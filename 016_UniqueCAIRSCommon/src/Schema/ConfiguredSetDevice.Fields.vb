@@ -33,6 +33,11 @@ Namespace Schema
                 RaxLicence
                 PendingScripts
                 DirectoryLineGUID
+                ' SetMain's analog port attributes, named by the client's LastAnalogAppearanceManager.
+                StartTn
+                SetSpanId
+                Platform
+                Tn
             End Enum
         End Class
     End Class

@@ -44,6 +44,9 @@ Namespace Schema
                 Working
                 TerminalName
                 ParentConnectivityGuid
+                ' Named by the client's building terminal details (CrossConnect's).
+                Side
+                Quantity
             End Enum
         End Class
     End Class

@@ -174,6 +174,9 @@ Partial Public Class View
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Working), Fields.Working.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.TerminalName), Fields.TerminalName.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.ParentConnectivityGuid), Fields.ParentConnectivityGuid.ToString)
+      ' Named by the client's building terminal details.
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Side), Fields.Side.ToString)
+      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Quantity), Fields.Quantity.ToString)
       Return m_DbFields
 
     End Function

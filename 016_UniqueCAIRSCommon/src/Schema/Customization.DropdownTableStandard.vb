@@ -36,12 +36,31 @@ Namespace Schema.Customization
             End Get
         End Property
 
+        Private m_fields As DBFieldCollection
+
+        ''' <summary>The key and text columns; built once, so a caller may add columns to the definition (DBFields) before a table is built from it.</summary>
         Public ReadOnly Property DataFields As DBFieldCollection Implements IClsDataDefinition.DataFields
             Get
-                Dim fields As New DBFieldCollection
-                fields.Add(New DBField(m_DropdownTableName, ValueKeyColumnName, False, m_ValueKeyDataType))
-                fields.Add(New DBField(m_DropdownTableName, DataValueColumnName, False, GetType(String)))
-                Return fields
+                If m_fields Is Nothing Then
+                    m_fields = New DBFieldCollection
+                    m_fields.Add(New DBField(m_DropdownTableName, ValueKeyColumnName, False, m_ValueKeyDataType))
+                    m_fields.Add(New DBField(m_DropdownTableName, DataValueColumnName, False, GetType(String)))
+                End If
+                Return m_fields
+            End Get
+        End Property
+
+        ''' <summary>The columns of the definition (the same collection as DataFields), as a schema class names them.</summary>
+        Public ReadOnly Property DBFields As DBFieldCollection
+            Get
+                Return DataFields
+            End Get
+        End Property
+
+        ''' <summary>The name of the dropdown table, as a schema class names its table.</summary>
+        Public ReadOnly Property TableName As String
+            Get
+                Return m_DropdownTableName
             End Get
         End Property
 
@@ -63,8 +82,18 @@ Namespace Schema.Customization
             Return New DBSchema.MetaSchemaProperties
         End Function
 
+        ''' <summary>
+        ''' Raised by AddToTable when the table lacks the key or text column of this definition, so a
+        ''' handler (Display.Properties.DropdownTableUseDataStructureItem) gives the table this data
+        ''' structure before the row is added.
+        ''' </summary>
+        Public Event UseDataStructureItem(ByVal sender As Object, ByVal dtDropdown As DataTable)
+
         ''' <summary>Adds a row with this key and text to a table built from this definition.</summary>
         Public Function AddToTable(dtDropdown As DataTable, valueKey As Object, dataValue As String) As DataRow
+            If Not dtDropdown.Columns.Contains(ValueKeyColumnName) OrElse Not dtDropdown.Columns.Contains(DataValueColumnName) Then
+                RaiseEvent UseDataStructureItem(Me, dtDropdown)
+            End If
             Dim row As DataRow = dtDropdown.NewRow
             row(ValueKeyColumnName) = If(valueKey, DBNull.Value)
             row(DataValueColumnName) = dataValue

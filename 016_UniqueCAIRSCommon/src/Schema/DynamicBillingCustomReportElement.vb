@@ -27,6 +27,8 @@ Partial Public Class DynamicBillingCustomReportElement
         Replacement_Text_If_Empty
         Prompt_User_for_Value
         Suffix_Text
+        ' Name the client's report setup form (FrmDynamicBillingCustomReportSetupDetail) sets on a new row when found; no column of the table holds it.
+        IsFixedSize
     End Enum 'Fields
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties

@@ -26,6 +26,8 @@ Namespace Schema
       Text
       Prompt_User_For_Value
       Prompt_Heading
+        ' Name the client's report setup form (FrmDynamicBillingCustomReportSetupDetail) sets on a new row when found; no column of the table holds it.
+        IsFixedSize
     End Enum
 
 #End Region

@@ -60,6 +60,7 @@ Namespace Schema
 
                 .Add(New DBField(TableName, Fields.Value2.ToString, False, GetType(String), 50, , , , , "The second value of the type."))
                 .Add(New DBField(TableName, Fields.ReportingUCMName.ToString, False, GetType(String), 100, , , , , "The UCM name used in reports."))
+                .Add(New DBField(TableName, Fields.Obsolete.ToString, False, GetType(Boolean), , , , , , "Marks a type that is no longer used."))
             End With
 
             Return m_DbFields
@@ -109,6 +110,7 @@ Namespace Schema
             DefaultReportCategoryGUID
             Value2
             ReportingUCMName
+            Obsolete
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

@@ -58,6 +58,12 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.SetButtonFeatureGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Set Button Feature Guid of the set button (named by the client's set management)."))
       m_DbFields.Add(New DBField(TableName, Fields.SetGroupPrimaryDirectoryLinePropertyGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Set Group Primary Directory Line Property Guid of the set button (named by the client's set management)."))
       m_DbFields.Add(New DBField(TableName, Fields.SwitchButton.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Switch Button of the set button (named by the client's set management)."))
+      m_DbFields.Add(New DBField(TableName, Fields.Dialable.ToString, False, GetType(Boolean), p_fieldDescription:="Whether calls can be dialed from the button."))
+      m_DbFields.Add(New DBField(TableName, Fields.Answerable.ToString, False, GetType(Boolean), p_fieldDescription:="Whether calls can be answered on the button."))
+      m_DbFields.Add(New DBField(TableName, Fields.DialOnly.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the button can only dial."))
+      m_DbFields.Add(New DBField(TableName, Fields.Hotline.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the button is a hotline."))
+      m_DbFields.Add(New DBField(TableName, Fields.PrimaryLineDevice.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the button is the primary line of the device."))
+      m_DbFields.Add(New DBField(TableName, Fields.Comment.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="A comment on the button."))
       Return m_DbFields
     End Function
 
@@ -226,6 +232,13 @@ Namespace Schema
           SetButtonFeatureGuid
           SetGroupPrimaryDirectoryLinePropertyGuid
           SwitchButton
+          ' The button's line flags and comment, listed with the set's buttons on a work order (001 frm_WorkOrderDetail.10).
+          Dialable
+          Answerable
+          DialOnly
+          Hotline
+          PrimaryLineDevice
+          Comment
       End Enum
   End Class
 

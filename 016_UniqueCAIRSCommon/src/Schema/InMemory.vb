@@ -101,11 +101,20 @@ Public Class InMemory
             Previous_Balance
             Current_Balance
             Payment
+            ' Columns of the account bill control's totals (001 AccountBillDetailControl).
+            TotalPastDue
+            PreviousBalanceNotPaid
+            Taxes
+            TotalAmountDue
         End Enum
         Public Enum ChargeCategory
             Non_Mission_Funded
             Mission_Funded
             Total
+            ' Rows of the account bill control's totals (001 AccountBillDetailControl).
+            CurrentBill
+            CreditsApplied
+            TotalDue
         End Enum
         Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
             Dim objMetaProperties As New Unique.Meta.DBSchema.MetaSchemaProperties
@@ -135,6 +144,12 @@ Public Class InMemory
                     Return "Mission Funded"
                 Case ChargeCategory.Total
                     Return "Total"
+                Case ChargeCategory.CurrentBill
+                    Return "Current Bill"
+                Case ChargeCategory.CreditsApplied
+                    Return "Credits Applied"
+                Case ChargeCategory.TotalDue
+                    Return "Total Due"
                 Case Else
                     ' Reached only for a value outside the three members, such as an integer cast
                     ' to ChargeCategory.
@@ -183,6 +198,10 @@ Public Class InMemory
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Payment.ToString, False, GetType(Decimal)))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Previous_Balance.ToString, False, GetType(Decimal)))
             m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Current_Balance.ToString, False, GetType(Decimal)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.TotalPastDue.ToString, False, GetType(Decimal)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.PreviousBalanceNotPaid.ToString, False, GetType(Decimal)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.Taxes.ToString, False, GetType(Decimal)))
+            m_DbFields.Add(New Unique.Utilities.DBField(TableOrViewName, Fields.TotalAmountDue.ToString, False, GetType(Decimal)))
             Return m_DbFields
         End Function
 

@@ -48,6 +48,8 @@ Namespace Schema
             Remove_Quotes_On_Output ' (Bit) Determines whether or not output of value includes quotes.
             Standard_Records_Only   ' (Bit) Determines whether or not to only output standard recrods. 
             API_Template            ' (Bit) Determines if this template will be used for API. a companion file will be needed.
+            PRECISE_TRANS_CODE      ' (Varchar) Transaction code the template window writes on each load ("2").
+            CreateByHand            ' (Bit) Whether the interface file is created by hand; the template window clears it on each load.
         End Enum
 
 #End Region 'Table Fields End
@@ -103,6 +105,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Remove_Quotes_On_Output.ToString, False, GetType(System.Boolean), , DbFieldDefault.DefaultYes,,, , "Determines whether or not output of value includes quotes."))
             m_DbFields.Add(New DBField(TableName, Fields.Standard_Records_Only.ToString, False, GetType(System.Boolean), , DbFieldDefault.DefaultYes,,, , "Determines whether or not to only output standard recrods."))
             m_DbFields.Add(New DBField(TableName, Fields.API_Template.ToString, False, GetType(System.Boolean), , DbFieldDefault.DefaultYes,,, , "Determines which 911 Template to use for API calls."))
+            m_DbFields.Add(New DBField(TableName, Fields.PRECISE_TRANS_CODE.ToString, False, GetType(System.String), 1, DbFieldDefault.EntryOnly,,, , "Transaction code the template window writes on each load."))
+            m_DbFields.Add(New DBField(TableName, Fields.CreateByHand.ToString, False, GetType(System.Boolean), , DbFieldDefault.DefaultNo,,, , "Whether the interface file is created by hand; the template window clears it on each load."))
 
             Return m_DbFields
 

@@ -94,6 +94,9 @@ Namespace Schema
 			<DBFieldDefinition(GetType(Boolean), "Search listings whose telephone number is a partial number.")> IsTelephoneNumberPartialNumber
 			<DBFieldDefinition(GetType(Guid), "Search listings of this directory.")> DirectoryGuid
 			<DBFieldDefinition("Search by text in the CICS short name.")> CicsShortName
+			' Criteria flags the client's phone book search forms set (FrmPhoneBookSearchDetail, FrmBulkPhoneSearchTagDetail); nullable, session-8 ruling.
+			<DBFieldDefinition(GetType(Boolean), "Search only listings of active phone lists.")> PhoneListActiveOnly
+			<DBFieldDefinition(GetType(Boolean), "Search the listings of all received phone lists.")> IsAllReceivedLists
 #End Region
 
 		End Enum
@@ -213,6 +216,8 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.IsTelephoneNumberPartialNumber.ToString, GetType(Boolean), , , "Search listings whose telephone number is a partial number."))
 			m_DbFields.Add(New DBField(TableName, Fields.DirectoryGuid.ToString, GetType(Guid), , , "Search listings of this directory."))
 			m_DbFields.Add(New DBField(TableName, Fields.CicsShortName.ToString, GetType(String), 255, , "Search by text in the CICS short name."))
+			m_DbFields.Add(New DBField(TableName, Fields.PhoneListActiveOnly.ToString, GetType(Boolean), , , "Search only listings of active phone lists."))
+			m_DbFields.Add(New DBField(TableName, Fields.IsAllReceivedLists.ToString, GetType(Boolean), , , "Search the listings of all received phone lists."))
 #End Region
 
 			Return m_DbFields

@@ -40,6 +40,12 @@ Partial Public Class PortDetail
         SyncTableName
         ' The port's availability status as a node port (the client's port display starts new rows at 0).
         AvailInd
+        ' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+        GroupName
+        CircuitIDStatus
+        CardChanged
+        ApplyGroupStartOption
+        OverrideStartOption
     End Enum
 
     Public Function GetMetaProperties() As Unique.Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties
@@ -101,6 +107,11 @@ Partial Public Class PortDetail
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.StartTypeString.ToString, False, GetType(String), 40, , , , , "The start type of the port as text."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.SyncTableName.ToString, False, GetType(String), 100, , , , , "The sync table the port row came from."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.AvailInd.ToString, False, GetType(System.Byte), 0, , , , , "The availability status of the port as a node port."))
+        m_DbFields.Add(New DBField(TableName, Fields.GroupName.ToString, False, GetType(String), p_fieldDescription:="Port group name given by the switch sync import (named by the client's switch sync import)"))
+        m_DbFields.Add(New DBField(TableName, Fields.CircuitIDStatus.ToString, False, GetType(Byte), p_fieldDescription:="Start option of the circuit ID set by the switch sync import (named by the client's switch sync import)"))
+        m_DbFields.Add(New DBField(TableName, Fields.CardChanged.ToString, False, GetType(Boolean), p_fieldDescription:="True when the switch reported a changed card (named by the client's switch sync import)"))
+        m_DbFields.Add(New DBField(TableName, Fields.ApplyGroupStartOption.ToString, False, GetType(Boolean), p_fieldDescription:="Apply the port group start option (named by the client's switch sync import)"))
+        m_DbFields.Add(New DBField(TableName, Fields.OverrideStartOption.ToString, False, GetType(Byte), p_fieldDescription:="Override start option (named by the client's switch sync import)"))
         Return m_DbFields
     End Function
 
@@ -210,6 +221,8 @@ Partial Public Class PortDetail
         [ON] = 0
         [OFF] = 1
         UserDefined = 2
+        ' Named by the client's switch sync import (001 Frm_SwitchSyncImport_NeedData, the circuit ID status of an imported port); the next free value.
+        ModifyProvision = 3
     End Enum
 
     ''' <summary>

@@ -235,6 +235,8 @@ Namespace Schema
 			MenuKey
 			Enabled
 			Visible
+			''' <summary>Set on a menu row the profile had none for, written when the profile is saved (001 FrmProfileMenuActionListDetail).</summary>
+			IsDataUpdatePending
 		End Enum
 
 #End Region
@@ -305,6 +307,7 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.Enabled.ToString, True, GetType(Boolean), 0, DbFieldDefault.NotNullNoDefault))
 
 			m_DbFields.Add(New DBField(TableName, Fields.Visible.ToString, True, GetType(Boolean), 0, DbFieldDefault.NotNullNoDefault))
+			m_DbFields.Add(New DBField(TableName, Fields.IsDataUpdatePending.ToString, False, GetType(Boolean)))
 
 			Return m_DbFields
 		End Function

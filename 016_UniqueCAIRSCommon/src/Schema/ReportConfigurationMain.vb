@@ -128,6 +128,18 @@ Partial Public Class ReportConfigurationMain
         BillsUnOfficial = 3
         AccountSummaryByDeptAndExtOfficial = 4
         AccountSummaryByDeptAndExtUnOfficial = 5
+        ' Categories of the call billing's report templates (001 FrmAlternateReportSelectionDialog: call billing also
+        ' lists the alternate payer's, pre-call billing the temporary payer's), next free values.
+        CallBilling = 6
+        AlternatePayer = 7
+        PreCallBilling = 8
+        TempPayer = 9
+        ' Billing report categories of the funding-provider and carrier accounts (001 AccountBillDetailControl), next free values.
+        FundingProviderBilling = 10
+        CarrierBilling = 11
+        ' Sub-report categories of the combined report setup (001 FrmBillingReportCombinedDetail), next free values.
+        DefaultSystemCairsReport = 12
+        Normal = 13
     End Enum
 
     ''' <summary>

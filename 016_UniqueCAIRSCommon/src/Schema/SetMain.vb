@@ -198,6 +198,10 @@ Partial Public Class SetMain
         m_DbFields.Add(New DBField(TableName, Fields.CRV.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The CRV of the set (named by the client's set management)."))
         m_DbFields.Add(New DBField(TableName, Fields.SWVER.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The SWVER of the set (named by the client's set management)."))
         m_DbFields.Add(New DBField(TableName, Fields.SYSVER.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The SYSVER of the set (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.StartTn.ToString, False, GetType(Integer), p_fieldDescription:="The starting terminal number (offset) of the set's analog port (named by the client's last analog appearance handling)."))
+        m_DbFields.Add(New DBField(TableName, Fields.SetSpanId.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The span of the set's analog port (named by the client's last analog appearance handling)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Platform.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The platform of the set's analog port (named by the client's last analog appearance handling)."))
+        m_DbFields.Add(New DBField(TableName, Fields.Tn.ToString, False, GetType(Integer), p_fieldDescription:="The terminal number of the set's analog port (named by the client's last analog appearance handling)."))
         Return m_DbFields
     End Function
 
@@ -1293,6 +1297,11 @@ Partial Public Class SetMain
         CRV
         SWVER
         SYSVER
+        ' Analog port attributes of a set, named by the client's LastAnalogAppearanceManager (copied to the hybrid set's switch fields); nullable, session-8 ruling.
+        StartTn
+        SetSpanId
+        Platform
+        Tn
     End Enum
 End Class
 

@@ -70,6 +70,10 @@ Partial Public Class SetType
         m_DbFields.Add(New DBField(TableName, Fields.SuppressOperatingSystemRestart.ToString, False, GetType(Boolean), p_fieldDescription:="The Suppress Operating System Restart of the set type (named by the client's set management)."))
         m_DbFields.Add(New DBField(TableName, Fields.OperatingSystemByte.ToString, False, GetType(Byte), p_fieldDescription:="The Operating System Byte of the set type (named by the client's set management)."))
         m_DbFields.Add(New DBField(TableName, Fields.SupervisorPassword.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Supervisor Password of the set type (named by the client's set management)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MinButtons.ToString, False, GetType(Integer), p_fieldDescription:="The least number of buttons a set of this type is assigned (named by the client's set type switch assignment)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MaxButtons.ToString, False, GetType(Integer), p_fieldDescription:="The most buttons a set of this type is assigned (named by the client's set type switch assignment)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MinMultiSwitch.ToString, False, GetType(Integer), p_fieldDescription:="The least number of switch groups a set of this type spans (named by the client's set type switch assignment)."))
+        m_DbFields.Add(New DBField(TableName, Fields.MaxMultiSwitch.ToString, False, GetType(Integer), p_fieldDescription:="The most switch groups a set of this type spans (named by the client's set type switch assignment)."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields() As DBFieldCollection Implements IClsDataDefinition.DataFields
@@ -195,6 +199,11 @@ Partial Public Class SetType
         SuppressOperatingSystemRestart
         OperatingSystemByte
         SupervisorPassword
+        ' Button and multi-switch limits of a set type, named by the client's ctlSetTypeSwitchAssignment; nullable, session-8 ruling.
+        MinButtons
+        MaxButtons
+        MinMultiSwitch
+        MaxMultiSwitch
     End Enum
 
     ''' <summary>

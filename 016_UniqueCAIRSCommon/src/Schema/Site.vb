@@ -104,6 +104,7 @@ Partial Public Class Site
         '2015-11-04 - EWSD REF -- Adding new fields for inventory part
         m_DbFields.Add(New DBField(TableName, Fields.Cxgrp.ToString, False, GetType(String), 20, DbFieldDefault.LeaveAlone, , , , "CXGRP Switch Value associated to site, (EWSD ONLY)"))
         m_DbFields.Add(New DBField(TableName, Fields.Holidayset.ToString, False, GetType(String), 50, DbFieldDefault.LeaveAlone, , , , "Holiday set of the site."))
+        m_DbFields.Add(New DBField(TableName, Fields.PhysicalEnvironment_GUID.ToString, False, GetType(Guid), , DbFieldDefault.LeaveAlone, , , , "The physical environment of the site."))
 
         Return m_DbFields
     End Function
@@ -328,6 +329,8 @@ Partial Public Class Site
         Cxgrp
         ''' <summary> Holiday set of the site, listed with the site by the site lists </summary>
         Holidayset
+        ''' <summary> Physical environment of the site (a view of the equipment-by-category report groups by it) </summary>
+        PhysicalEnvironment_GUID
     End Enum
 
     ''' <summary> Extra Fields for Site </summary>

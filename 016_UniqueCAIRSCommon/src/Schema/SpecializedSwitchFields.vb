@@ -80,6 +80,13 @@ Namespace Schema
 		    PartyLineNumber
 		    SwitchLineType
 		    TypeGuid
+		    ' The last analog appearance's port, class of service/restriction names and port position, named by the client's LastAnalogAppearanceManager; nullable, session-8 ruling.
+		    PortName
+		    CosName
+		    CorName
+		    Offset
+		    Span
+		    Platform
 		End Enum
 #End Region
 
@@ -255,6 +262,12 @@ Namespace Schema
 			m_DbFields.Add(New Utilities.DBField(TableName, Fields.PartyLineNumber.ToString, False, GetType(String), p_maxLength:=20, p_fieldDescription:="The Party Line Number of the switch-specific fields (named by the client's set management)."))
 			m_DbFields.Add(New Utilities.DBField(TableName, Fields.SwitchLineType.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Switch Line Type of the switch-specific fields (named by the client's set management)."))
 			m_DbFields.Add(New Utilities.DBField(TableName, Fields.TypeGuid.ToString, False, GetType(Guid), p_fieldDescription:="The Type Guid of the switch-specific fields (named by the client's set management)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.PortName.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The port name of the last analog appearance (named by the client's last analog appearance handling)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.CosName.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The class of service name of the last analog appearance (named by the client's last analog appearance handling)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.CorName.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The class of restriction name of the last analog appearance (named by the client's last analog appearance handling)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.Offset.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The port offset (starting terminal number) of the last analog appearance (named by the client's last analog appearance handling)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.Span.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The port span of the last analog appearance (named by the client's last analog appearance handling)."))
+			m_DbFields.Add(New Utilities.DBField(TableName, Fields.Platform.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The port platform of the last analog appearance (named by the client's last analog appearance handling)."))
 			Return m_DbFields
 
 		End Function

@@ -20,6 +20,8 @@ Partial Public Class StandardDirectory
         Standard_Directory_Miscellaneous_4  'N   Text                    Miscellaneous field for standard directory.
         Standard_Directory_Miscellaneous_5	'N	 Text	                 Miscellaneous field for standard directory.
         VersionStamp                    'Y   Guid                    Record's version tracking GUID - invisible and used for syncing/tracking purposes.
+        ' Named by the client's FrmStandardDirectoryDetail (the entity a new phone book listing of the directory relates to); nullable, session-8 ruling.
+        EquipmentGUID                   'N   Guid                    The equipment the directory number belongs to.
     End Enum
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
@@ -73,6 +75,7 @@ Partial Public Class StandardDirectory
         ' VersionStamp comes from the shared helper, so it matches the same column in other
         ' tables.
         m_DbFields.Add(Definition.General.VersionStamp.CreateField(TableName))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.EquipmentGUID.ToString, False, GetType(Guid), 0, Utilities.DBFieldDefault.None, , , , "The equipment the directory number belongs to (named by the client's standard directory details)."))
         Return m_DbFields
     End Function
 

@@ -45,6 +45,8 @@ Namespace Schema
             Security_Protocol_Type
             SSH_Authentication_Method
             Folder_Path_from_CES
+            ' Named by the client's switch connection details (a new connection starts with False).
+            RequirePasswordRotation
         End Enum
 
         Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
@@ -105,6 +107,7 @@ Namespace Schema
                 .Add(SSHAuthMethod)
                 Dim FolderPathFromCES As New DBField(TableName, Fields.Folder_Path_from_CES.ToString, False, GetType(String), 0, p_fieldDescription:="When transferring config files from CES to the switch, this is the root folder where the files need to be transferred.")
                 .Add(FolderPathFromCES)
+                .Add(New DBField(TableName, Fields.RequirePasswordRotation.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Marks the connection's access code as one that must be rotated."))
             End With
             Return m_DbFields
         End Function

@@ -72,6 +72,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Use_Advanced_Sync_Options.ToString, True, GetType(Boolean), , _
                 DbFieldDefault.Empty, , , , _
               "Turns on advanced sync options.  The sync options are chosen when a sync is run."))
+            m_DbFields.Add(New DBField(TableName, Fields.DataFilter.ToString, False, GetType(String), p_fieldDescription:="The filter applied to the switch report data of the sync (named by the client's sync project window; hidden for script-only projects)."))
+            m_DbFields.Add(New DBField(TableName, Fields.ScriptDisplayAdvancedOptions.ToString, False, GetType(Boolean), p_fieldDescription:="Shows the advanced options of the sync script when a sync is run (named by the client's sync project window; hidden for script-only projects)."))
             Return m_DbFields
         End Function
 
@@ -237,6 +239,9 @@ Namespace Schema
             RevisionProcessSearch
             SwitchSyncScriptGUID
             SwitchSyncAction
+            ' Columns the client's sync project window (001 Frm_SwitchSyncProjectMain) names; nullable, added under the session-8 ruling.
+            DataFilter
+            ScriptDisplayAdvancedOptions
         End Enum
     End Class
 End Namespace

@@ -57,6 +57,14 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.isFreeOfCharge.ToString, False, GetType(Boolean), , , , , , "Whether the feature is free of charge."))
             m_DbFields.Add(New DBField(TableName, Fields.isProcessed.ToString, False, GetType(Boolean), , , , , , "Whether the row has been processed."))
 
+            m_DbFields.Add(New DBField(TableName, Fields.DN_Type.ToString, False, GetType(String), p_fieldDescription:="DN type of the key (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.FKC.ToString, False, GetType(String), p_fieldDescription:="Feature key code (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.Key_Value.ToString, False, GetType(String), p_fieldDescription:="Key value (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.KeyValue_Num.ToString, False, GetType(String), p_fieldDescription:="Key value number (the port number of the key) (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.Relay_Rack.ToString, False, GetType(String), p_fieldDescription:="Relay rack (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.RelatedIDGUID.ToString, False, GetType(Guid), p_fieldDescription:="The switch sync record the row relates to (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.RelatedFKMFeatureGUID.ToString, False, GetType(Guid), p_fieldDescription:="The CAIRS feature key map feature of the row (named by the client's switch sync import)"))
+
             Return m_DbFields
         End Function
 
@@ -113,6 +121,14 @@ Namespace Schema
             UsedForReporting
             isFreeOfCharge
             isProcessed
+            ' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+            DN_Type
+            FKC
+            Key_Value
+            KeyValue_Num
+            Relay_Rack
+            RelatedIDGUID
+            RelatedFKMFeatureGUID
         End Enum
 
         ''' <summary>
@@ -347,6 +363,12 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Exclude.ToString, False, GetType(Boolean), p_fieldDescription:="Records flagged Exclude are left out of the sync list but remain in the table."))
             m_DbFields.Add(New DBField(TableName, Fields.SyncTableName.ToString, False, GetType(String), 50, p_fieldDescription:="Name of the sync table the port details of this record are looked up by."))
 
+            m_DbFields.Add(New DBField(TableName, Fields.CARD_CHANGED.ToString, False, GetType(Boolean), p_fieldDescription:="True when the card of the port changed in the switch (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.GROUPING_CODE.ToString, False, GetType(String), p_fieldDescription:="Grouping code of the port (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.NeedImported.ToString, False, GetType(Boolean), p_fieldDescription:="True once the import created the port (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.RelatedCAIRSPortDetailGUID.ToString, False, GetType(Guid), p_fieldDescription:="The CAIRS port of the row (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, Fields.RelatedIDGUID.ToString, False, GetType(Guid), p_fieldDescription:="The switch sync record the row relates to (named by the client's switch sync import)"))
+
             Return m_DbFields
         End Function
 
@@ -389,6 +411,12 @@ Namespace Schema
             NewPortStart
             Exclude
             SyncTableName
+            ' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+            CARD_CHANGED
+            GROUPING_CODE
+            NeedImported
+            RelatedCAIRSPortDetailGUID
+            RelatedIDGUID
         End Enum
 
         Default ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

@@ -51,6 +51,14 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.StartType.ToString, False, GetType(String), 40, , , , , "The start type of the port."))
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.UsedForReporting.ToString, False, GetType(Boolean), , , , , , "Whether the row is used for reporting."))
 
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Card_Changed.ToString, False, GetType(Boolean), p_fieldDescription:="True when the card of the port changed in the switch (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.Grouping_Code.ToString, False, GetType(String), p_fieldDescription:="Grouping code of the port (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.PortImported.ToString, False, GetType(Boolean), p_fieldDescription:="True once the import created the port (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.PortNumber.ToString, False, GetType(String), p_fieldDescription:="Port number (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.PortPhysSeq.ToString, False, GetType(String), p_fieldDescription:="Physical sequence of the port (its circuit ID) (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.RelatedCAIRSPortDetailGUID.ToString, False, GetType(Guid), p_fieldDescription:="The CAIRS port of the row (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_Port.Fields.RelatedIDGUID.ToString, False, GetType(Guid), p_fieldDescription:="The switch sync record the row relates to (named by the client's switch sync import)"))
+
             Return m_DbFields
         End Function
 
@@ -125,6 +133,14 @@ Namespace Schema
             InDumpFile
             StartType
             UsedForReporting
+            ' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+            Card_Changed
+            Grouping_Code
+            PortImported
+            PortNumber
+            PortPhysSeq
+            RelatedCAIRSPortDetailGUID
+            RelatedIDGUID
         End Enum
 
     End Class

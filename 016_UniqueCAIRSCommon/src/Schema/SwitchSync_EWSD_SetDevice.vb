@@ -112,6 +112,31 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.FromCairs.ToString, False, GetType(Boolean), , , , , , "True when the row was built from the CAIRS side, False when from the switch dump"))
             m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Equipped.ToString, False, GetType(Boolean), , , , , , "True when the port card type counts as equipped"))
 
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.DN2.ToString, False, GetType(Byte), p_fieldDescription:="Button number of the switch set row (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.MainExtenion.ToString, False, GetType(String), p_fieldDescription:="Main listed extension of the switch set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Position.ToString, False, GetType(String), p_fieldDescription:="Port position of the switch set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.PortNumber.ToString, False, GetType(String), p_fieldDescription:="Port number of the switch set row; empty for a button row (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.RelatedSwitchSyncSetMainGUID.ToString, False, GetType(Guid), p_fieldDescription:="The switch sync set the row belongs to (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.SwitchSyncSetType.ToString, False, GetType(Byte), p_fieldDescription:="2 when the import modifies an existing CAIRS set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.IsAnalog.ToString, False, GetType(Byte), p_fieldDescription:="Analog (1) or digital set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.IsButtonCreated.ToString, False, GetType(Boolean), p_fieldDescription:="True once the import created the button (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Is_Button_Created_Attribute.ToString, False, GetType(String), p_fieldDescription:="Button created attribute of the switch set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Directory_Extension.ToString, False, GetType(String), p_fieldDescription:="Directory number of the button (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Set_Type.ToString, False, GetType(String), p_fieldDescription:="Set type of the switch set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Volume_Provisioned.ToString, False, GetType(String), p_fieldDescription:="Volume provisioned attribute (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Ticket_Phase.ToString, False, GetType(String), p_fieldDescription:="Ticket phase (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Termination_Date.ToString, False, GetType(DateTime), p_fieldDescription:="Termination date (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.In_Service_Date.ToString, False, GetType(DateTime), p_fieldDescription:="In service date (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Purged_Date.ToString, False, GetType(DateTime), p_fieldDescription:="Purged date (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Scre_Usage.ToString, False, GetType(String), p_fieldDescription:="Screen usage (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.CCS7_Link_Set.ToString, False, GetType(String), p_fieldDescription:="CCS7 link set (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Add_Equips_Listing.ToString, False, GetType(String), p_fieldDescription:="Additional equipment listing (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Button_Labels.ToString, False, GetType(String), p_fieldDescription:="Button labels (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Incomplete_Attribute.ToString, False, GetType(String), p_fieldDescription:="Incomplete attribute (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.On_Order_Attribute.ToString, False, GetType(String), p_fieldDescription:="On order attribute (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Primary_Request_Type_Attribute.ToString, False, GetType(String), p_fieldDescription:="Primary request type attribute (named by the client's switch sync import)"))
+            m_DbFields.Add(New DBField(TableName, SwitchSync_EWSD_SetDevice.Fields.Secondary_Dir_Line_Listing.ToString, False, GetType(String), p_fieldDescription:="Secondary directory line listing (named by the client's switch sync import)"))
+
             Return m_DbFields
         End Function
 
@@ -275,6 +300,31 @@ Namespace Schema
             Record_Channel_Options
             FromCairs
             Equipped
+            ' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+            DN2
+            MainExtenion
+            Position
+            PortNumber
+            RelatedSwitchSyncSetMainGUID
+            SwitchSyncSetType
+            IsAnalog
+            IsButtonCreated
+            Is_Button_Created_Attribute
+            Directory_Extension
+            Set_Type
+            Volume_Provisioned
+            Ticket_Phase
+            Termination_Date
+            In_Service_Date
+            Purged_Date
+            Scre_Usage
+            CCS7_Link_Set
+            Add_Equips_Listing
+            Button_Labels
+            Incomplete_Attribute
+            On_Order_Attribute
+            Primary_Request_Type_Attribute
+            Secondary_Dir_Line_Listing
         End Enum
 
     End Class

@@ -44,6 +44,8 @@ Namespace Schema
 			TerminalInPositionNumber
 			TerminalOutCableId
 			TerminalOutPositionNumber
+			' Named by the client's building terminal details (the building of a new terminal connection).
+			Building_GUID
 		End Enum
 
 
@@ -67,6 +69,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalInPositionNumber.ToString, False, GetType(Integer), , , , , , "The incoming position number of the terminal."))
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalOutCableId.ToString, False, GetType(String), 50, , , , , "The outgoing cable of the terminal."))
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalOutPositionNumber.ToString, False, GetType(Integer), , , , , , "The outgoing position number of the terminal."))
+            m_DbFields.Add(New DBField(Me.TableName, Me.Fields.Building_GUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Blank, Building.GUIDRelationship, , , "The building of the terminal connection (named by the client's building terminal details)."))
 
 
 			Return m_DbFields

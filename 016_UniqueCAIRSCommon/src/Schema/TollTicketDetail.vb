@@ -151,6 +151,8 @@ Partial Public Class TollTicketDetail
         Connection_Made_TimeStamp
         UTC_Connection_Made_TimeStamp
         CallRecordGUID
+        ' Names the client forms look up a grid column by (FrmTollTicketDockedDetail); no column of the table holds them, so the lookups find none.
+        NumberOrCodeDialedCallRoutingCodes
     End Enum
 
 #End Region

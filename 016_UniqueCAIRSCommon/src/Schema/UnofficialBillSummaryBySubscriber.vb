@@ -63,6 +63,12 @@ Partial Public Class View
             ' they are referenced by bare column name.
             collFields.Add(CreateFieldWithNoTableReference(schCalls.Fn(BilledAssignmentCallsByType.Fields.Call_Count, False), Fields.Call_Count))
             collFields.Add(CreateFieldWithNoTableReference(schCalls.Fn(BilledAssignmentCallsByType.Fields.Total_Minutes, False), Fields.Total_Minutes))
+            ' Group-by columns of the client's unofficial bill summary (001 FrmUnofficialBillSummaryBy*Menu): the bill type
+            ' and send method are the account's type and mail delivery preference; account and cycle names have no source column (NULL).
+            collFields.Add(New DBField(String.Empty, "NULL", Fields.AccountName.ToString, GetType(String)))
+            collFields.Add(schAccount.DBFieldItem(BillingAccount.Fields.Account_Type), Fields.BillType.ToString)
+            collFields.Add(schAccount.DBFieldItem(BillingAccount.Fields.Mail_Delivery_Preference), Fields.BillSendMethod.ToString)
+            collFields.Add(New DBField(String.Empty, "NULL", Fields.BillingCycleName.ToString, GetType(String)))
             Return collFields
         End Function
 
@@ -152,6 +158,11 @@ Partial Public Class View
             Total_Minutes
 
             BilledHistoryGUID
+            ' Group-by columns of the client's unofficial bill summary (001 FrmUnofficialBillSummaryBySubscriberMenu).
+            AccountName
+            BillType
+            BillSendMethod
+            BillingCycleName
         End Enum
 
         ''' <summary>

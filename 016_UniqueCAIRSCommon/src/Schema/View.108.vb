@@ -166,6 +166,8 @@ Namespace Schema
                 ''' </summary>
                 ''' <remarks></remarks>
                 Hold_Date
+                ADJUSTABLEGUID
+                WORKORDERMODELGUID
             End Enum
             Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Utilities.IClsDataDefinition.GetMetaProperties
                 Dim ret = New Meta.DBSchema.MetaSchemaProperties
@@ -210,6 +212,10 @@ Namespace Schema
                 ' activity row matching the SrcCode filter.
                 ret.Add(New DBField([String].Empty, String.Format("HOLDACTIVITY.{0}", WorkOrderActivity.Fields.Activity_Date), False, GetType(System.DateTime), 0, DbFieldDefault.Null),
                    Fields.Hold_Date.ToString)
+                ret.Add(oSchema.schWorkOrder(WorkOrderMain.Fields.ADJUSTABLEGUID),
+                 Fields.ADJUSTABLEGUID.ToString)
+                ret.Add(oSchema.schWorkOrder(WorkOrderMain.Fields.WORKORDERMODELGUID),
+                 Fields.WORKORDERMODELGUID.ToString)
 
                 Return ret
             End Function

@@ -215,6 +215,29 @@ Partial Public Class View
             m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_STN.ToString, GetType(String)))
             m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Value_Set_Name.ToString, GetType(String)))
             m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.dirGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Add_Equips_Listing.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Button_Labels.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.CCS7_Link_Set.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.In_Service_Date.ToString, GetType(DateTime)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Incomplete_Attribute.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.IsAnalog.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.IsOnExt.ToString, GetType(Byte)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Is_Button_Created_Attribute.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.On_Order_Attribute.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Primary_Request_Type_Attribute.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Purged_Date.ToString, GetType(DateTime)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Scre_Usage.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Secondary_Dir_Line_Listing.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Set_Type.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchSyncExtension.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchSyncSetDirectoryNumberDetailGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchSyncSetMainGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchSyncSetPortGUID.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.SwitchSyncSetPosition.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Sync_ActionType.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Termination_Date.ToString, GetType(DateTime)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Ticket_Phase.ToString, GetType(String)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "NULL", SwitchSyncNSetDeviceList.Fields.Volume_Provisioned.ToString, GetType(String)))
             Return m_DbFields
 
         End Function
@@ -405,6 +428,30 @@ Partial Public Class View
             Value_STN
             Value_Set_Name
             dirGUID
+            ' Columns the client's switch sync import (001 Frm_SwitchSyncImport, Frm_SwitchSyncImport_NeedData) names; nullable, added under the session-8 ruling.
+            Add_Equips_Listing
+            Button_Labels
+            CCS7_Link_Set
+            In_Service_Date
+            Incomplete_Attribute
+            IsAnalog
+            IsOnExt
+            Is_Button_Created_Attribute
+            On_Order_Attribute
+            Primary_Request_Type_Attribute
+            Purged_Date
+            Scre_Usage
+            Secondary_Dir_Line_Listing
+            Set_Type
+            SwitchSyncExtension
+            SwitchSyncSetDirectoryNumberDetailGUID
+            SwitchSyncSetMainGUID
+            SwitchSyncSetPortGUID
+            SwitchSyncSetPosition
+            Sync_ActionType
+            Termination_Date
+            Ticket_Phase
+            Volume_Provisioned
         End Enum
 
 

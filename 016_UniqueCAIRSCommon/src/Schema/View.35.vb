@@ -238,6 +238,11 @@ Partial Public Class View
             Plan
             Total_International_Roaming_Charge
             Other_Charge
+            ' Group-by columns of the client's unofficial bill summary (001 FrmUnofficialBillSummaryByNumberMenu).
+            AccountName
+            BillType
+            BillSendMethod
+            BillingCycleName
         End Enum
 
 #Region " GetMetaProperties "
@@ -319,6 +324,12 @@ Partial Public Class View
                 ' call-info source appended in CreateViewSelectQueryText.
                 .Add(CreateFieldWithNoTableReference(tblCalls.Fn(BilledAssignmentCallsByType.Fields.Call_Count), Fields.Call_Count, GetType(Decimal)))
                 .Add(CreateFieldWithNoTableReference(tblCalls.Fn(BilledAssignmentCallsByType.Fields.Total_Minutes), Fields.Total_Minutes, GetType(Decimal)))
+                ' Group-by columns of the client's unofficial bill summary (001 FrmUnofficialBillSummaryBy*Menu): the bill type
+                ' and send method are the account's type and mail delivery preference; account and cycle names have no source column (NULL).
+                .Add(New DBField(String.Empty, "NULL", Fields.AccountName.ToString, GetType(String)))
+                .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Account_Type), Fields.BillType.ToString)
+                .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Mail_Delivery_Preference), Fields.BillSendMethod.ToString)
+                .Add(New DBField(String.Empty, "NULL", Fields.BillingCycleName.ToString, GetType(String)))
             End With
             Return coll
         End Function

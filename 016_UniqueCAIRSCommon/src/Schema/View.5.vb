@@ -128,6 +128,12 @@ Namespace Schema
                 m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, QrSchema.WorkOrderMain.FnOrderTroubleMisc28, Fields.Order_Trouble_Misc_28.ToString, GetType(String)))
                 m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, QrSchema.WorkOrderMain.FnOrderTroubleMisc29, Fields.Order_Trouble_Misc_29.ToString, GetType(String)))
                 m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, QrSchema.WorkOrderMain.FnOrderTroubleMisc30, Fields.Order_Trouble_Misc_30.ToString, GetType(String)))
+                ' The counts come through the order's own columns.
+                Dim orderSchema As New WorkOrderMain
+                m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, orderSchema.Fn(WorkOrderMain.Fields.CountOfHoldTransactions), Fields.CountOfHoldTransactions.ToString, GetType(Integer)))
+                m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, orderSchema.Fn(WorkOrderMain.Fields.CountOfServiceLinks), Fields.CountOfServiceLinks.ToString, GetType(Integer)))
+                m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, orderSchema.Fn(WorkOrderMain.Fields.CountOfEquipmentItemAlarmConversionTransactions), Fields.CountOfEquipmentItemAlarmConversionTransactions.ToString, GetType(Integer)))
+                m_DbFields.Add(New Unique.Utilities.DBField(QrSchema.WorkOrderMain.TableOrViewName, orderSchema.Fn(WorkOrderMain.Fields.CountOfNotes), Fields.CountOfNotes.ToString, GetType(Integer)))
 
                 ' Returns the same collection that was just stored in m_DbFields.
                 Return m_DbFields

@@ -248,6 +248,9 @@ Namespace Schema
                 Dim oField56 As New DBField(oSchema.WorkOrderMain, WorkOrderMain.Fields.Order_Trouble_Misc_30)
                 m_DbFields.Add(oField56, Fields.Order_Trouble_Misc_30.ToString)
 
+                Dim oField57 As New DBField(oSchema.WorkOrderMain, WorkOrderMain.Fields.Report_CircuitId)
+                m_DbFields.Add(oField57, Fields.UCASE_tblworkorder_Report_CircuitId.ToString)
+
                 ' The returned collection is the m_DbFields instance itself, so changes made by a
                 ' caller are seen by this view as well.
                 Return m_DbFields

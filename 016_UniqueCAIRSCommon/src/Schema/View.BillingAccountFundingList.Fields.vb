@@ -43,6 +43,12 @@ Namespace Schema
                 AccountCC
                 UserCC
                 EffectiveDate
+                ' Group-by columns of the client's payment history (001 FrmPaymentHistoryMenu2); no source column.
+                Program
+                PayerCode
+                PayerClass
+                State
+                NumberOfPayments
             End Enum
         End Class
     End Class

@@ -179,6 +179,12 @@ Namespace Schema
                 m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.IsTotalPayment.ToString, GetType(Boolean)))
                 m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.AccountCC.ToString, GetType(String)))
                 m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.UserCC.ToString, GetType(String)))
+                ' Payment history group-by columns (001 FrmPaymentHistoryMenu2) with no source column (NULL).
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.Program.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.PayerCode.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.PayerClass.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.State.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS INT)", Fields.NumberOfPayments.ToString, GetType(Integer)))
 
                 Return m_DbFields
             End Function

@@ -147,6 +147,8 @@ Partial Public Class View
             Order_Trouble_Misc_28
             Order_Trouble_Misc_29
             Order_Trouble_Misc_30
+            ' The report's circuit ID (WorkOrderMain.Report_CircuitId); FrmOrderTroubleReportMenu groups by it.
+            UCASE_tblworkorder_Report_CircuitId
         End Enum
 #Region "Direct Common Properties"
         ''' <summary>

@@ -126,6 +126,87 @@ Partial Public Class View
       Return views
     End Function
 
+    ' The view's fields under the names the client's order lists use (FrmOrderMenuList_Generic:
+    ' its group-by views and the columns it formats and searches).
+    ''' <summary>The work flow of the order.</summary>
+    Public ReadOnly Property WorkflowCode As Fields
+      Get
+        Return Fields.WorkFlow_Name
+      End Get
+    End Property
+    ''' <summary>The category of the order.</summary>
+    Public ReadOnly Property GeneralWorkflowBreed As Fields
+      Get
+        Return Fields.Work_Order_Category
+      End Get
+    End Property
+    ''' <summary>The due date of the order.</summary>
+    Public ReadOnly Property OrderDueDate As Fields
+      Get
+        Return Fields.Due_Date
+      End Get
+    End Property
+    ''' <summary>The date the order was opened (its scheduled start).</summary>
+    Public ReadOnly Property ScheduledStartDate As Fields
+      Get
+        Return Fields.Open_Date
+      End Get
+    End Property
+    ''' <summary>The number of times the order was put on hold.</summary>
+    Public ReadOnly Property CountOfHoldTransactions As Fields
+      Get
+        Return Fields.CountOfHoldTransactions
+      End Get
+    End Property
+    ''' <summary>The number of services linked to the order.</summary>
+    Public ReadOnly Property CountOfServiceLinks As Fields
+      Get
+        Return Fields.CountOfServiceLinks
+      End Get
+    End Property
+    ''' <summary>The number of equipment item alarm conversion transactions of the order.</summary>
+    Public ReadOnly Property CountOfEquipmentItemAlarmConversionTransactions As Fields
+      Get
+        Return Fields.CountOfEquipmentItemAlarmConversionTransactions
+      End Get
+    End Property
+    ''' <summary>The number of notes of the order.</summary>
+    Public ReadOnly Property CountOfNotes As Fields
+      Get
+        Return Fields.CountOfNotes
+      End Get
+    End Property
+    ''' <summary>The organization the order is for.</summary>
+    Public ReadOnly Property Customer As Fields
+      Get
+        Return Fields.Organization_Name
+      End Get
+    End Property
+    ''' <summary>The contact of the order.</summary>
+    Public ReadOnly Property Party As Fields
+      Get
+        Return Fields.Contact_Name
+      End Get
+    End Property
+    ''' <summary>The status of the order.</summary>
+    Public ReadOnly Property CurrentStatus As Fields
+      Get
+        Return Fields.Current_Status
+      End Get
+    End Property
+    ''' <summary>The user the order is assigned to.</summary>
+    Public ReadOnly Property CurrentFlatAssignment As Fields
+      Get
+        Return Fields.Assigned_User
+      End Get
+    End Property
+    ''' <summary>Whether the record is a trouble ticket.</summary>
+    Public ReadOnly Property IsTroubleTicket As Fields
+      Get
+        Return Fields.IsTroubleTicket
+      End Get
+    End Property
+
     ''' <summary>
     ''' Holds the schema-name helpers used to build the qualified column names in the query text.
     ''' </summary>
@@ -221,6 +302,11 @@ Partial Public Class View
       Order_Trouble_Misc_28 = 65
       Order_Trouble_Misc_29 = 66
       Order_Trouble_Misc_30 = 67
+      ' Counts of the order (WorkOrderMain), which the order lists group by.
+      CountOfHoldTransactions = 68
+      CountOfServiceLinks = 69
+      CountOfEquipmentItemAlarmConversionTransactions = 70
+      CountOfNotes = 71
     End Enum
   End Class
 

@@ -181,6 +181,12 @@ Partial Public Class View
             SpeedDial
             Text_CAIRS_Only
             feature_status
+            ' Defaults the client's FrmSwitchFKM.Features gives a new feature row (through UpdateFieldIfFound);
+            ' the view selects no column of these names.
+            Invisible
+            Required
+            fkmfIsRequiredOrig
+            MaxLength
         End Enum
 #Region "IDatabaseView implementation"
 

@@ -28,6 +28,10 @@ Namespace Schema
                 IsSectionHeader
                 IsComplete
                 LayerNumber
+                IsRequired
+                DataType
+                IsFromMasterAccount
+                dataElementType
             End Enum
         End Class
     End Class

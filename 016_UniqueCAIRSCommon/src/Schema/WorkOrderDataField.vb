@@ -55,6 +55,10 @@ Namespace Schema
                 m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.IsSectionHeader), WorkOrderDataField.Fields.IsSectionHeader.ToString(), GetType(Boolean)))
                 m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.IsComplete), WorkOrderDataField.Fields.IsComplete.ToString(), GetType(Boolean)))
                 m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.LayerNumber), WorkOrderDataField.Fields.LayerNumber.ToString(), GetType(Integer)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.Required), WorkOrderDataField.Fields.IsRequired.ToString(), GetType(Boolean)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.Data_Element_Type), WorkOrderDataField.Fields.DataType.ToString(), GetType(String)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.IsFromMasterAccount), WorkOrderDataField.Fields.IsFromMasterAccount.ToString(), GetType(Boolean)))
+                m_DbFields.Add(New DBField(fieldTable.TableName, fieldTable.Fn(WorkOrderField.Fields.Data_Element_Type), WorkOrderDataField.Fields.dataElementType.ToString(), GetType(String)))
 
                 Return m_DbFields
             End Function

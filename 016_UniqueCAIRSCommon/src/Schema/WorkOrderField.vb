@@ -39,6 +39,9 @@ Namespace Schema
       IsSectionHeader
       IsComplete
       LayerNumber
+      ' The kind of data element ("Component", "Custom Fields") and whether the value comes from the master account (001 WorkCenterFieldControl, frm_WorkOrderDetail.6).
+      Data_Element_Type
+      IsFromMasterAccount
     End Enum
 
     Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
@@ -71,6 +74,8 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.IsSectionHeader.ToString, False, GetType(Boolean), , , , , , "Whether the field is a section header of its work center's list rather than a data entry."))
       m_DbFields.Add(New DBField(TableName, Fields.IsComplete.ToString, False, GetType(Boolean), , , , , , "Whether the field was marked complete for the Work Order."))
       m_DbFields.Add(New DBField(TableName, Fields.LayerNumber.ToString, False, GetType(Integer), , , , , , "The nesting level of the field in its work center's list."))
+      m_DbFields.Add(New DBField(TableName, Fields.Data_Element_Type.ToString, False, GetType(String), 50, , , , , "The kind of data element (Component, Custom Fields)."))
+      m_DbFields.Add(New DBField(TableName, Fields.IsFromMasterAccount.ToString, False, GetType(Boolean), , , , , , "Whether the value comes from the master account."))
 
       Return m_DbFields
 

@@ -89,6 +89,16 @@ Namespace Schema
 			ThirdPartySerialNumber
 			ThirdPartySerialNumberLong
 			UPDATEDON
+			' Counts of an order that the order lists group by (001 FrmOrderMenuList_Generic); no table holds them.
+			CountOfHoldTransactions
+			CountOfServiceLinks
+			CountOfEquipmentItemAlarmConversionTransactions
+			CountOfNotes
+			' The circuit ID an order report names (001 FrmOrderTroubleReportMenu groups by it).
+			Report_CircuitId
+			' Named by the client's copy of an order (frm_WorkOrderDetail.3), which leaves them out of the copy.
+			ADJUSTABLEGUID
+			WORKORDERMODELGUID
 		End Enum
 
 		Private Const TblName As String = "Work_Order_Main"
@@ -221,6 +231,13 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.ThirdPartySerialNumber.ToString, False, GetType(String), 50, , , , , "The third-party serial number of the order."))
 			m_DbFields.Add(New DBField(TableName, Fields.ThirdPartySerialNumberLong.ToString, False, GetType(Guid), , , , , , "The third-party device record of the order (the set's cell phone)."))
 			m_DbFields.Add(New DBField(TableName, Fields.UPDATEDON.ToString, False, GetType(DateTime), , , , , , "The date and time the order was last updated."))
+			m_DbFields.Add(New DBField(TableName, Fields.CountOfHoldTransactions.ToString, False, GetType(Integer), , , , , , "The number of times the order was put on hold."))
+			m_DbFields.Add(New DBField(TableName, Fields.CountOfServiceLinks.ToString, False, GetType(Integer), , , , , , "The number of services linked to the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.CountOfEquipmentItemAlarmConversionTransactions.ToString, False, GetType(Integer), , , , , , "The number of equipment item alarm conversion transactions of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.CountOfNotes.ToString, False, GetType(Integer), , , , , , "The number of notes of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.Report_CircuitId.ToString, False, GetType(String), 50, , , , , "The circuit ID the order's report names."))
+			m_DbFields.Add(New DBField(TableName, Fields.ADJUSTABLEGUID.ToString, False, GetType(Guid), , , , , , "The adjustable record of the order."))
+			m_DbFields.Add(New DBField(TableName, Fields.WORKORDERMODELGUID.ToString, False, GetType(Guid), , , , , , "The work order model the order was made from."))
 
 
 			Return m_DbFields

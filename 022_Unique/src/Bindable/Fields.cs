@@ -15,6 +15,14 @@ namespace Unique.Bindable
             get { return m_Value; }
             set { SetPropertyField(ref m_Value, value, nameof(Value)); }
         }
+
+        /// <summary>
+        /// The value's text ("" when there is no value), as editors and validators read it.
+        /// </summary>
+        public override string ToString()
+        {
+            return m_Value == null ? string.Empty : m_Value.ToString();
+        }
     }
 
     /// <summary>

@@ -42,6 +42,11 @@ Namespace ControlUtilities.GridTreeController
             InitializeGrid()
         End Sub
 
+        ''' <summary>A tree list on the grid of a list control whose top band lists the records of the action set.</summary>
+        Public Sub New(ByVal grid As GridControl, ByVal actionSet As UniqueActionSet)
+            Me.New(grid.UltraGrid, actionSet)
+        End Sub
+
         ''' <summary>A tree list whose top band is run by a band manager of the form's own (its action set and row managers).</summary>
         Public Sub New(ByVal grid As UltraGrid, ByVal bandManager As ZenleMexBand.UniqueBandManager)
             MyBase.New()

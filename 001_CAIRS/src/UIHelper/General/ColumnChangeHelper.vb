@@ -167,7 +167,7 @@ Namespace UIHelper.General
 			Dim dropdownName As String = dtOrgDrop.TableName
 			If ds.Tables.Contains(dropdownName) Then
 				Dim asc As New AccountConsolidatedList
-				Dim fn As String = asc.Fn(AccountConsolidatedList.Fields.fnServiceAddressDetail, False)
+				Dim fn As String = asc.Fn(AccountConsolidatedList.Fields.Account_Number, False)
 				If ds.Tables(dropdownName).Columns.Contains(fn) = False Then
 					ds.Tables(dropdownName).Columns.Add(fn)
 				End If

@@ -485,6 +485,11 @@ Namespace Display.Interfaces
                 Always = 1
                 ClearOnly = 2
                 IfParentIsBlank = 3
+                ' Named by the client's phone book search forms (FrmPhoneBookSearchDetail,
+                ' FrmBulkPhoneSearchTagDetail: a copy-add clears the field, the other keeps it); the
+                ' next free values.
+                CopyAdd = 4
+                CopyAddOther = 5
             End Enum
 
             Private m_allowFill As FillOption

@@ -21,7 +21,68 @@ namespace Unique.Framework.Collect
         public MatchSourceViewModel MatchSource
         {
             get { return m_matchSource; }
-            set { if (SetPropertyField(ref m_matchSource, value)) UpdateActiveData(); }
+            set
+            {
+                var old = m_matchSource;
+                if (SetPropertyField(ref m_matchSource, value))
+                {
+                    if (old != null)
+                        old.DataFieldChanged -= MatchSource_DataFieldChanged;
+                    if (value != null)
+                    {
+                        value.DataFieldChanged += MatchSource_DataFieldChanged;
+                        // A saved match source as loaded is what later edits are compared with.
+                        if (!value.IsNew)
+                            value.AcceptChanges();
+                    }
+                    UpdateActiveData();
+                }
+            }
+        }
+
+        /// <summary>
+        /// Raised when a field of the match source record changes; PropertyName is the field's column
+        /// name (e.g. Match_Source_Name).
+        /// </summary>
+        public event System.ComponentModel.PropertyChangedEventHandler MatchSourceDataFieldChanged;
+
+        private void MatchSource_DataFieldChanged(object sender, System.ComponentModel.PropertyChangedEventArgs e)
+        {
+            MatchSourceDataFieldChanged?.Invoke(this, e);
+        }
+
+        private CollectSourceViewModel m_collectSource;
+        /// <summary>
+        /// The collection source the raw data in DataBuffer was loaded from; null before a load.
+        /// </summary>
+        public CollectSourceViewModel CollectSource
+        {
+            get { return m_collectSource; }
+            private set { SetPropertyField(ref m_collectSource, value); }
+        }
+
+        /// <summary>
+        /// Takes the raw data a MatchSource.LIST.LoadRawData load gave: the raw records
+        /// (CollectRawRecord rows) in the first table of "DataSet" and their collection source (a
+        /// CollectSource DTO) under "CollectSource". They become the buffer, and matching starts again
+        /// at its first line. A failed load changes nothing.
+        /// </summary>
+        public void LoadDataComplete(object sender, Unique.Utilities.ModelState e)
+        {
+            if (e == null || e.Exception != null)
+                return;
+            var lines = new List<MatchDataItemViewModel>();
+            if (e.HashTable["DataSet"] is DataSet ds && ds.Tables.Count > 0)
+            {
+                foreach (var record in Unique.CoreBase.DTO.Transfer.From.DataTable<Unique.DTO.Table.CollectRawRecord.DTOBasic>(ds.Tables[0]))
+                    lines.Add(new MatchDataItemViewModel { Data = record });
+            }
+            var source = e.HashTable["CollectSource"] as Unique.DTO.Table.CollectSource.DTOBasic;
+            var collectSource = source == null ? null : new CollectSourceViewModel(new CollectViewModel(source));
+            collectSource?.RawData.DataList.AddRange(lines);
+            CollectSource = collectSource;
+            DataBuffer.DataList = lines;
+            Refresh();
         }
 
         public MatchDataSetViewModel DataBuffer { get; } = new MatchDataSetViewModel();

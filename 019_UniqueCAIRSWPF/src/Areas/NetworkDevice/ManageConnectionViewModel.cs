@@ -12,6 +12,7 @@ using Unique.Framework.NetworkDevice;
 using Unique.Framework.Storage;
 using Unique.Meta.Primitive;
 using Unique.Utilities;
+using DTOBasic = Unique.DTO.View.Connectivity.DTOBasic;
 
 namespace Unique.CAIRS.WPF.Areas.NetworkDevice
 {

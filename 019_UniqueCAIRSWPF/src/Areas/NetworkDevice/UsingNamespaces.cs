@@ -8,3 +8,4 @@ namespace Unique.Primitive { }
 namespace Unique.Primitive.Configuration { }
 namespace Unique.Primitive.WPF.Element { }
 namespace Unique.Utilities.Function { }
+namespace Unique.DTO.Nonpublic { }

@@ -176,6 +176,11 @@ namespace Unique.CAIRS.WPF.Areas.PendingChange
         public DTOStateWrapper<SyncRequest.DTOBasic> DTORequest { get; set; }
 
         /// <summary>
+        /// The user's answer in the delete dialog (Okay: schedule the delete; Aborted: cancelled).
+        /// </summary>
+        public DeleteDialogResult Result { get; set; }
+
+        /// <summary>
         /// True while a sync of the record runs on the server.
         /// </summary>
         public bool IsSyncRunning { get; set; }

@@ -1242,6 +1242,8 @@ namespace Unique.CAIRS.Common
             private const string mc_className = "CustomReport_";
             public const string JSONData = mc_className + "JSONData",
                                 ReportKey = mc_className + "ReportKey",
+                                // Named by 001 FrmStandardSetMenu (the list the removal request runs against).
+                                ListKey = mc_className + "ListKey",
                                 RecordAssociation = mc_className + "RecordAssociation",
                                 RecordTemplate = mc_className + "RecordTemplate",
                                 ExternalIntegrationModel = mc_className + "ExternalIntegrationModel",

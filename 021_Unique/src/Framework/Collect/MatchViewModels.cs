@@ -52,7 +52,155 @@ namespace Unique.Framework.Collect
         public string MatchSourceName
         {
             get { return DTO.MatchSourceName; }
-            set { DTO.MatchSourceName = value; OnPropertyChanged(nameof(MatchSourceName)); }
+            set { if (DTO.MatchSourceName != value) { DTO.MatchSourceName = value; OnDataFieldChanged(nameof(MatchSourceName), SchemaDef.FdMatchSourceName); } }
+        }
+
+        public bool Disabled
+        {
+            get { return DTO.MatchSourceDisabled; }
+            set { if (DTO.MatchSourceDisabled != value) { DTO.MatchSourceDisabled = value; OnDataFieldChanged(nameof(Disabled), SchemaDef.FdMatchSourceDisabled); } }
+        }
+
+        public EnumDropdownBase SourceDataFormat
+        {
+            get { return SourceDataFormatDropdown.Convert(DTO.MatchSourceDataFormat); }
+            set { byte v = value?.Value ?? 0; if (DTO.MatchSourceDataFormat != v) { DTO.MatchSourceDataFormat = v; OnDataFieldChanged(nameof(SourceDataFormat), SchemaDef.FdMatchSourceDataFormat); } }
+        }
+
+        public string Delimiter
+        {
+            get { return DTO.MatchDelimiter; }
+            set { if (DTO.MatchDelimiter != value) { DTO.MatchDelimiter = value; OnDataFieldChanged(nameof(Delimiter), SchemaDef.FdMatchDelimiter); } }
+        }
+
+        public EnumDropdownBase DelimiterTranslationType
+        {
+            get { return TranslationTypeDropdown.Convert(DTO.DelimiterTranslationType); }
+            set { byte v = value?.Value ?? 0; if (DTO.DelimiterTranslationType != v) { DTO.DelimiterTranslationType = v; OnDataFieldChanged(nameof(DelimiterTranslationType), SchemaDef.FdDelimiterTranslationType); } }
+        }
+
+        public EnumDropdownBase ExistingRecordAction
+        {
+            get { return ExistingRecordActionDropdown.Convert(DTO.ExistingRecordAction); }
+            set { byte v = value?.Value ?? 0; if (DTO.ExistingRecordAction != v) { DTO.ExistingRecordAction = v; OnDataFieldChanged(nameof(ExistingRecordAction), SchemaDef.FdExistingRecordAction); } }
+        }
+
+        public string MatchSourceDescription
+        {
+            get { return DTO.MatchSourceDescription; }
+            set { if (DTO.MatchSourceDescription != value) { DTO.MatchSourceDescription = value; OnDataFieldChanged(nameof(MatchSourceDescription), SchemaDef.FdMatchSourceDescription); } }
+        }
+
+        private MatchTableSelection m_destinationTable;
+        /// <summary>
+        /// The table the matched rows are written to (the schema's entry for DTO.DestinationTable).
+        /// </summary>
+        public MatchTableSelection DestinationTable
+        {
+            get
+            {
+                if (string.IsNullOrEmpty(DTO.DestinationTable))
+                    return null;
+                if (m_destinationTable == null || m_destinationTable.TableName != DTO.DestinationTable)
+                    m_destinationTable = MatchTableSelection.Translate(DTO.DestinationTable);
+                return m_destinationTable;
+            }
+            set { UpdateDestinationTable(value?.TableName); }
+        }
+
+        /// <summary>
+        /// Sets the destination table by its name (empty for none).
+        /// </summary>
+        public void UpdateDestinationTable(string tableName)
+        {
+            if (string.IsNullOrEmpty(tableName))
+                tableName = null;
+            if (DTO.DestinationTable == tableName)
+                return;
+            DTO.DestinationTable = tableName;
+            m_destinationTable = null;
+            OnDataFieldChanged(nameof(DestinationTable), SchemaDef.FdDestinationTable);
+        }
+
+        /// <summary>
+        /// Raised when a field of the match source record changes; PropertyName is the field's column
+        /// name (e.g. Match_Source_Name).
+        /// </summary>
+        public event PropertyChangedEventHandler DataFieldChanged;
+
+        private void OnDataFieldChanged(string propertyName, string columnName)
+        {
+            OnPropertyChanged(propertyName);
+            DataFieldChanged?.Invoke(this, new PropertyChangedEventArgs(columnName));
+        }
+
+        /// <summary>
+        /// True while the record is not yet saved (a new match source).
+        /// </summary>
+        public bool IsNew { get; set; }
+
+        private DTOMatchSource m_savedDTO;
+        private string m_savedJSON;
+
+        /// <summary>
+        /// True when the record or any of its patterns, lines, criteria, fields, disjointed links or
+        /// collect sources differ from the last AcceptChanges (every record counts as changed before
+        /// the first one).
+        /// </summary>
+        public bool HasChanges
+        {
+            get
+            {
+                if (m_savedDTO == null || IsNew)
+                    return true;
+                return !Compare.IsMatch(m_savedDTO, DTO) || SerializeJSON() != m_savedJSON;
+            }
+        }
+
+        /// <summary>
+        /// Takes the current values as the saved ones.
+        /// </summary>
+        public void AcceptChanges()
+        {
+            IsNew = false;
+            m_savedDTO = DTO.Copy();
+            m_savedJSON = SerializeJSON();
+        }
+
+        /// <summary>
+        /// The model that saves this match source: MatchSource.INSERT for a new one, else
+        /// MatchSource.UPDATE, with the view model under CustomDTOValue and its GUID under GUID.
+        /// </summary>
+        public Unique.Utilities.ModelState CreateSaveModel()
+        {
+            var modelState = new Unique.Utilities.ModelState(IsNew ? Unique.CAIRS.Common.Actions.MatchSource.Insert : Unique.CAIRS.Common.Actions.MatchSource.Update);
+            modelState.HashTable["GUID"] = RecordGUID;
+            modelState.HashTable["CustomDTOValue"] = this;
+            return modelState;
+        }
+
+        /// <summary>
+        /// Throws when the match source cannot be saved or exported: it needs a name, and each of its
+        /// patterns (not deleted) needs a name.
+        /// </summary>
+        public void Validate()
+        {
+            if (string.IsNullOrWhiteSpace(MatchSourceName))
+                throw new ApplicationException("The match source needs a name.");
+            foreach (var pattern in PatternList.Where(p => !p.IsDeleted))
+            {
+                if (string.IsNullOrWhiteSpace(pattern.PatternName))
+                    throw new ApplicationException("Every pattern needs a name.");
+            }
+        }
+
+        /// <summary>
+        /// The match source with its patterns (lines, criteria, fields, indirect fields), disjointed
+        /// links and collect sources as JSON (deleted items left out); MatchJSONHelper reads it back.
+        /// </summary>
+        public string SerializeJSON()
+        {
+            return Newtonsoft.Json.JsonConvert.SerializeObject(MatchSourceExport.FromViewModel(this), Newtonsoft.Json.Formatting.Indented);
         }
 
         public ObservableCollection<MatchPatternViewModel> PatternList { get; } = new ObservableCollection<MatchPatternViewModel>();

@@ -123,6 +123,11 @@ namespace Unique.Meta.Report
 
         public object Value { get; private set; }
 
+        /// <summary>
+        /// The text a report shows for the value (a record's name for its GUID); null when none is given.
+        /// </summary>
+        public string DisplayText { get; set; }
+
         public override string ToString()
         {
             return Value == null ? string.Empty : Convert.ToString(Value);

@@ -14,9 +14,15 @@ namespace Unique.SwitchAPI.Cisco.DataTransfer
         public MasterDirectoryNumber()
         {
             this.DirectoryNumber = new SelectableTextField();
+            this.GlobalLineSettings = new GlobalLineSettings();
         }
 
         public SelectableTextField DirectoryNumber { get; private set; }
+
+        /// <summary>
+        /// The settings of the line shared by every phone it appears on.
+        /// </summary>
+        public GlobalLineSettings GlobalLineSettings { get; private set; }
 
         private Guid m_numberPlanListingGuid;
         public Guid NumberPlanListingGuid

@@ -18,7 +18,7 @@ namespace Unique.SwitchAPI.Foundation
             this.Items = new List<SwitchSummaryItem>();
         }
 
-        public List<SwitchSummaryItem> Items { get; private set; }
+        public List<SwitchSummaryItem> Items { get; set; }
 
         /// <summary>
         /// Checks every loaded detail; items whose detail was never loaded were not edited.

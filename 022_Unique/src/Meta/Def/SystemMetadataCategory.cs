@@ -198,6 +198,8 @@ namespace Unique.Meta.Def
         // The data sources of the report builder that 013's note conversion repoints (the global
         // reports, stored as Report items by 018 GlobalCustomReport).
         BuilderDataSources = Report,
+        // 001 FrmCustomerCodeEnhancedDetail: the custom billing reports, stored as Report items.
+        WebReport = Report,
 
         Unknown = 255
     }

@@ -1,3 +1,4 @@
+Imports Unique.CAIRS.Common.Display.Interfaces
 Namespace ControlUtilities.Storage.DataFill
 Public Class DataFillManager
   Implements IDisposable
@@ -139,7 +140,7 @@ Public Class DataFillManager
         Dim dictFillFields As Dictionary(Of String, DisplayItemBase.AutoFillField)
 
         ' Try and retrieve the display object that uses the key.
-        di = Utilities.TryGetDisplayItem(Me.DisplayKey)
+        di = Unique.CAIRS.Common.Display.Utilities.TryGetDisplayItem(Me.DisplayKey)
         If (di Is Nothing) Then
           ' Not found, do not try and perform data fill for this control.
           Return Nothing
@@ -167,7 +168,7 @@ Public Class DataFillManager
         While (enumerator.MoveNext())
           ' Only FillAllowed makes the screen supported. FillWhenEmpty or EmptyOnly fields on
           ' their own do not.
-          If (enumerator.Current.Value.AllowFill = DisplayItemBase.AutoFillField.FillOption.FillAllowed) Then Return True
+          If (enumerator.Current.Value.AllowFill = DisplayItemBase.AutoFillField.FillOption.Always) Then Return True
         End While
       End Using
 
@@ -392,10 +393,10 @@ Public Class DataFillManager
 
       Select Case column.AllowFill()
 
-        Case DisplayItemBase.AutoFillField.FillOption.FillAllowed
+        Case DisplayItemBase.AutoFillField.FillOption.Always
           ' This column can have the related data populated, so fill the data fill template.
           DoFill(ugr, gridCol, fillGroup, colName)
-        Case DisplayItemBase.AutoFillField.FillOption.FillWhenEmpty
+        Case DisplayItemBase.AutoFillField.FillOption.IfParentIsBlank
           ' Check the parent column.  If the parent is empty, add this column to the template.
           If (ugr.Cells(column.ParentField).Value Is DBNull.Value) Then
             DoFill(ugr, gridCol, fillGroup, colName)
@@ -750,7 +751,7 @@ Public Class DataFillManager
       For Each itm As KeyValuePair(Of String, DisplayItemBase.AutoFillField) In Me.m_dictAutoFill
         ' DBNull is queued for every column that allows any kind of fill, including EmptyOnly and
         ' FillWhenEmpty.
-        If itm.Value.AllowFill <> DisplayItemBase.AutoFillField.FillOption.NotAllowed Then
+        If itm.Value.AllowFill <> DisplayItemBase.AutoFillField.FillOption.Never Then
           Dim dff As DataFillField = New DataFillField
           dff.FieldValue = DBNull.Value
           df.DataFillFields.Add(itm.Key, dff)
@@ -913,14 +914,14 @@ Try
       fillThisColumn = False
       ' EmptyOnly columns are written only when clearing, and FillAllowed columns always are.
       If (isClearingData) Then
-        If (column.AllowFill() = DisplayItemBase.AutoFillField.FillOption.EmptyOnly) Then
+        If (column.AllowFill() = DisplayItemBase.AutoFillField.FillOption.ClearOnly) Then
           fillThisColumn = True
         End If
       End If
 
-      If column.AllowFill() = DisplayItemBase.AutoFillField.FillOption.FillAllowed Then
+      If column.AllowFill() = DisplayItemBase.AutoFillField.FillOption.Always Then
         fillThisColumn = True
-      ElseIf (column.AllowFill() = DisplayItemBase.AutoFillField.FillOption.FillWhenEmpty) Then
+      ElseIf (column.AllowFill() = DisplayItemBase.AutoFillField.FillOption.IfParentIsBlank) Then
         ' This means we have to lookup the ParentColumn empty value, if ParentColumn is empty then
         ' we can populate this column (because this column is only allowed to be filled when its ParentColumn is empty)
         Dim ParentColumn As DisplayItemBase.AutoFillField = Nothing
@@ -943,7 +944,7 @@ Try
         Dim cellNewValue As DataFillField
         gridCell = ugr.Cells(gridCol)
         Dim cellDisplay As String = Nothing
-        Dim gridDropdown As Infragistics.Win.UltraWinGrid.ValueList = gridCol.ValueList
+        Dim gridDropdown As Infragistics.Win.IValueList = gridCol.ValueList
 
         ' Get the new value for the grid field.
         cellNewValue = Nothing

@@ -53,17 +53,17 @@ Namespace Helper.Accounting.SummaryTree
 
       With viewList
         .Add(SimpleListKey)
-        .Add(Common.Schema.View.CallRecordList.Fields.CallIsActive.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.NetCost.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.Department.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.ServiceSupplier.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.ServiceType.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.CallCategoryName.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.ServiceGroup.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.AssignedCallOwnerStaffAccount.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.AssignedCallOwnerGroupProfile.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.ExtensionIdentity.ToString)
-        .Add(Common.Schema.View.CallRecordList.Fields.CallType.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.IsBilled.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Cost.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Organization.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Trunk.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Type_Of_Service.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Country.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Site.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Subscriber.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Account_Number.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Extension.ToString)
+        .Add(Common.Schema.View.CallRecordList.Fields.Call_Type.ToString)
         .Add(CustomViews.ViewGreatestCost)
         .Add(CustomViews.ViewMostFrequentlyDialed)
         .Add(CustomViews.ViewGreatestDuration)
@@ -96,13 +96,13 @@ Namespace Helper.Accounting.SummaryTree
     Public Overrides Function ViewGroupRelatedColumn(ByVal viewGroupName As String) As String
       Select Case viewGroupName
         Case CustomViews.ViewGreatestCost
-          Return Common.Schema.View.CallRecordList.Fields.NetCost.ToString
+          Return Common.Schema.View.CallRecordList.Fields.Cost.ToString
 
         Case CustomViews.ViewMostFrequentlyDialed
-          Return Common.Schema.View.CallRecordList.Fields.TelephoneNumberIncludeFormat.ToString
+          Return Common.Schema.View.CallRecordList.Fields.Called_Number.ToString
 
         Case CustomViews.ViewGreatestDuration
-          Return Common.Schema.View.CallRecordList.Fields.NetCost.ToString
+          Return Common.Schema.View.CallRecordList.Fields.Cost.ToString
 
         Case CustomViews.CustomView
           ' The Custom View is actually returned and set when the custom criteria dialog is closed.
@@ -120,13 +120,13 @@ Namespace Helper.Accounting.SummaryTree
     Public Overrides Function OrderByFields(ByVal viewToLoad As String) As String
       Select Case viewToLoad
         Case CustomViews.ViewGreatestCost
-          Return Common.Schema.CallRecordSummary.Fields.NetCostSum.ToString & " DESC"
+          Return Common.Schema.CallRecordSummary.Fields.Total_Cost.ToString & " DESC"
 
         Case CustomViews.ViewMostFrequentlyDialed
-          Return Common.Schema.CallRecordSummary.Fields.NetCharge1Max.ToString & " DESC"
+          Return Common.Schema.CallRecordSummary.Fields.Total_Calls.ToString & " DESC"
 
         Case CustomViews.ViewGreatestDuration
-          Return Common.Schema.CallRecordSummary.Fields.DurationSum.ToString & " DESC"
+          Return Common.Schema.CallRecordSummary.Fields.Total_Call_Duration.ToString & " DESC"
 
         Case Else
           Return MyBase.OrderByFields(viewToLoad)

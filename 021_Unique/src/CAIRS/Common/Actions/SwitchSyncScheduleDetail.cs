@@ -12,7 +12,7 @@ namespace Unique.CAIRS.Common.Actions
 	{
 
 		/// <summary>
-		/// Full basic set with no extra keys. All six properties return their matching constants.
+		/// The detail rows of a switch sync schedule (018 CustomActionAndFeatureDAO SwitchSyncScheduleDetail); full basic set with no extra keys, as SwitchSyncScheduleMain.
 		/// </summary>
 		public const string ClassName = "SwitchSyncScheduleDetail";
 		public const string Insert = "SwitchSyncScheduleDetail.INSERT";
@@ -64,13 +64,15 @@ namespace Unique.CAIRS.Common.Actions
 		{
 			Hashtable hstActions = new Hashtable();
 
-			AddBasic.AddBasicActionsToHashTable(hstActions, this, includeSubActions);
-
-			// AddSubActions is empty, so only the basic registration depends on the flag.
+            AddBasic.AddBasicActionsToHashTable(hstActions, this, includeSubActions);
+            
+			// AddSubActions is empty, so the table is the same for either flag value, apart from
+			// the basic registration.
 			if(includeSubActions)
 			{
 				AddSubActions(hstActions);
 			}
+			
 			return hstActions;
 		}
 
@@ -79,7 +81,8 @@ namespace Unique.CAIRS.Common.Actions
         /// </summary>
         private void AddSubActions(Hashtable hstActions)
         {
-        }
-         
+
+        } 
+
 	}
 }

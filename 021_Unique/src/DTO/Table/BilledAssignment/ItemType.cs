@@ -71,6 +71,12 @@ namespace Unique.DTO.Table.BilledAssignment
 		BillingID = 61,
 		Corporate_Card = 62,
 		CalCard = 63,
+		// Named by 001 FrmConfiguredItemAccountEquipmentDetail (item types without equipment and services, and the
+		// service-or-feature items whose item code is fixed); no stored value shown anywhere: the next free values.
+		ServiceOrFeature = 64,
+		LegacyConfiguredItemFromCircuit = 65,
+		LegacyConfiguredItemFromOrgStruct = 66,
+		PackageFromPackageImport = 67,
 		Undefined = 255, // Under condition that it was deleted, but needs a base value
 	}
 }

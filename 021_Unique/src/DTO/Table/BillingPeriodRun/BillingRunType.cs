@@ -12,5 +12,7 @@ namespace Unique.DTO.Table.BillingPeriodRun
 		Adjustment = 2,
 		// Named by the client's billing-run window (only such runs may adjust rates); no stored value shown anywhere: the next free value.
 		EditedTransaction = 3,
+		// Named by the client's billing-run window (FB60 accounts payable runs); the next free value.
+		Accounts_Payable = 4,
 	}
 }

@@ -10,5 +10,7 @@ namespace Unique.DTO.Table.CiscoPhone
 		GatewayEndpoint = 2,
 		CTI_Route = 10,
 		DeviceProfile = 254,
+		// Named by 001 FrmCiscoPhoneDetail (a set that defines a phone template, never loaded from the switch); the next free value.
+		Cisco_Phone_Template_Definition = 255,
 	}
 }

@@ -12,5 +12,7 @@ namespace Unique.DTO.Table.EquipmentServiceMain
 		/// the next free value.
 		/// </summary>
 		Empty = 2,
+		// A type whose items are sets (FrmEquipmentAndServiceDetails.BillableCostTypeIsSetType); next free value.
+		Set = 3,
 	}
 }

@@ -118,6 +118,15 @@ namespace Unique.DTO.Table.Switch
 		iClass = 54,
 		Ambasador = 55,
 		CiscoIpPhone = 56,
-		Cisco8800 = 57
+		Cisco8800 = 57,
+		// Named by 001 Frm_SwitchSyncProjectMain (the switch type whose sync project shows script arguments); the next free value.
+		NexGen = 58,
+		// Named by 001 FrmCallPickupGroupDetail (the switch type whose pickup groups are removed by script) and
+		// FrmSwitchFKM.Features (the switch types whose feature key maps are read-only or editable); the next free values.
+		DTIT_01 = 59,
+		DMS1000 = 60,
+		AXE = 61,
+		E10 = 62,
+		GeneralSwitch = 63
 	}
 }

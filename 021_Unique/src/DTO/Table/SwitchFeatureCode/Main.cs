@@ -35,5 +35,7 @@ namespace Unique.DTO.Table.SwitchFeatureCode
 		HybridAnalog				= 14,
 		Call						= 15,
 		TDC							= 16,
+		// Named by 001 FrmSwitchFKM.Features (a new feature key map feature, not tied to the switch's category); the next free value.
+		Either						= 17,
 	}
 }

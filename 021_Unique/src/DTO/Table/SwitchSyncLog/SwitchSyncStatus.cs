@@ -42,6 +42,10 @@ namespace Unique.DTO.Table.SwitchSyncLog
 		RequestComplete				= Waiting_for_Compare,
 		Running						= Sync_In_Progress,
 		Processing					= Sync_In_Progress,
-		FailedSync					= Sync_Failed
+		FailedSync					= Sync_Failed,
+
+		// Named by 001 Frm_SwitchSyncProjectMain (the last sync's result for the results warning); the next free values.
+		CompletedWithErrors			= 14,
+		NoResults					= 15
 	}
 }

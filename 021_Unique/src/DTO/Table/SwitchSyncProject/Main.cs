@@ -69,6 +69,8 @@ namespace Unique.DTO.Table.SwitchSyncProject
 		OutOfSync_And_NotInSwitch_And_NotInCAIRS = AllRecords,
 		AllOutOfSync			= Out_of_Sync_Records,
 		MismatchedOnly			= Out_of_Sync_Records,
-		UnSynced				= Out_of_Sync_Records
+		UnSynced				= Out_of_Sync_Records,
+		// Named by 001 Frm_SwitchSyncProjectSyncResults (sync the valid records not in the switch); the next free value.
+		ValidNotInSwitch		= 4
 	}
 }

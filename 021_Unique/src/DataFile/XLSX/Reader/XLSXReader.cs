@@ -34,6 +34,61 @@ namespace Unique.DataFile.XLSX.Reader
     }
 
     /// <summary>
+    /// A cell of a sheet row: its zero-based column and its text.
+    /// </summary>
+    public class SheetCell
+    {
+        public SheetCell(int cellIndex, string value)
+        {
+            CellIndex = cellIndex;
+            Value = value ?? string.Empty;
+        }
+
+        public int CellIndex { get; private set; }
+        public string Value { get; private set; }
+
+        public object GetValue()
+        {
+            return Value;
+        }
+
+        public override string ToString()
+        {
+            return Value;
+        }
+    }
+
+    /// <summary>
+    /// A row of a sheet: its one-based row number and its non-empty cells.
+    /// </summary>
+    public class SheetRow
+    {
+        private readonly List<string> m_values;
+
+        public SheetRow(int rowNumber, List<string> values)
+        {
+            RowNumber = rowNumber;
+            m_values = values ?? new List<string>();
+        }
+
+        public int RowNumber { get; private set; }
+
+        public IEnumerable<SheetCell> Cells
+        {
+            get
+            {
+                for (int i = 0; i < m_values.Count; i++)
+                {
+                    if (!string.IsNullOrEmpty(m_values[i]))
+                    {
+                        yield return new SheetCell(i, m_values[i]);
+                    }
+                }
+            }
+        }
+    }
+
+    /// <summary>
     /// Reads the rows of one sheet of an .xlsx file forward only: Open picks the sheet, NextRow
     /// moves to the next row and CurrentValues / ReadRow give its cells as text. Dates are given in
     /// the current culture's format, other numbers as stored. Rows missing from the file (empty
@@ -57,6 +112,7 @@ namespace Unique.DataFile.XLSX.Reader
         private int m_currentRowNumber;
         private int m_nextFileRowNumber;
         private List<string> m_nextFileRowValues;
+        private List<string> m_headerValues = new List<string>();
 
         public XLSXReader(string theFullFilePath)
         {
@@ -79,6 +135,31 @@ namespace Unique.DataFile.XLSX.Reader
         public int CurrentRowNumber
         {
             get { return m_currentRowNumber; }
+        }
+
+        /// <summary>
+        /// The number of columns of the header row (the first row after RowsBeforeHeaderToSkip), up to its last
+        /// non-empty cell; 0 until NextRow has read the first row.
+        /// </summary>
+        public int TotalColumns
+        {
+            get { return m_headerValues.Count; }
+        }
+
+        /// <summary>
+        /// The header row's cell at the zero-based column columnIndex (empty past its last cell).
+        /// </summary>
+        public SheetCell HeaderCell(int columnIndex)
+        {
+            return new SheetCell(columnIndex, columnIndex < m_headerValues.Count ? m_headerValues[columnIndex] : string.Empty);
+        }
+
+        /// <summary>
+        /// The current row with its non-empty cells.
+        /// </summary>
+        public SheetRow CurrentRow
+        {
+            get { return new SheetRow(m_currentRowNumber, CurrentValues); }
         }
 
         public List<WorkSheetName> ListWorksheetNames()
@@ -114,15 +195,38 @@ namespace Unique.DataFile.XLSX.Reader
             m_currentRowNumber = 0;
             m_nextFileRowNumber = 0;
             m_nextFileRowValues = null;
+            m_headerValues = new List<string>();
             CurrentValues = new List<string>();
             EOF = false;
             ReadNextFileRow();
         }
 
         /// <summary>
-        /// Moves to the next row; false at the end of the sheet.
+        /// Rows above the header row: the first NextRow after Open passes over them, so that the
+        /// row it moves to is the header row (the one TotalColumns and HeaderCell describe).
+        /// </summary>
+        public int RowsBeforeHeaderToSkip { get; set; }
+
+        /// <summary>
+        /// Moves to the next row; false at the end of the sheet. The first call after Open moves
+        /// past the RowsBeforeHeaderToSkip rows first.
         /// </summary>
         public bool NextRow()
+        {
+            if (m_currentRowNumber == 0)
+            {
+                for (int i = 0; i < RowsBeforeHeaderToSkip; i++)
+                {
+                    if (!NextFileRow())
+                    {
+                        return false;
+                    }
+                }
+            }
+            return NextFileRow();
+        }
+
+        private bool NextFileRow()
         {
             if (m_sheetReader == null)
             {
@@ -144,6 +248,10 @@ namespace Unique.DataFile.XLSX.Reader
             {
                 CurrentValues = m_nextFileRowValues;
                 ReadNextFileRow();
+            }
+            if (m_currentRowNumber == RowsBeforeHeaderToSkip + 1)
+            {
+                m_headerValues = CurrentValues.Take(CurrentValues.FindLastIndex(v => !string.IsNullOrEmpty(v)) + 1).ToList();
             }
             return true;
         }

@@ -15,6 +15,8 @@ namespace Unique.Framework.BulkChange.Definition
         /// </summary>
         Modify = 0,
         Add = 1,
-        Delete = 2
+        Delete = 2,
+        // Offered by no form yet (FrmBulkChangeDetails takes it out of the operation list with Add); next free value.
+        Replace = 3
     }
 }

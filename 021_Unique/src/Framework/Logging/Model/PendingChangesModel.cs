@@ -39,6 +39,15 @@ namespace Unique.Framework.Logging.Model
             }
         }
 
+        /// <summary>
+        /// Puts the changes into a model state under ModelStateKey (as the sync requests and the
+        /// pending change saves send them).
+        /// </summary>
+        public void SetInModelState(ModelState modelState)
+        {
+            modelState.HashTable[ModelStateKey] = this;
+        }
+
         public List<PendingChangeRecordModel> RecordList { get; set; }
 
         /// <summary>

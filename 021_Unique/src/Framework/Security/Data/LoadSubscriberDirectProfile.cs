@@ -19,6 +19,7 @@ namespace Unique.Framework.Security.Data
         private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileMenuAssoc.DTOBasic> CmdLoadMenus = NewRelatedLoad<Unique.DTO.Table.ProfileMenuAssoc.DTOBasic>();
         private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileSiteAssoc.DTOBasic> CmdLoadSites = NewRelatedLoad<Unique.DTO.Table.ProfileSiteAssoc.DTOBasic>();
         private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileOrgAssoc.DTOBasic> CmdLoadOrgs = NewRelatedLoad<Unique.DTO.Table.ProfileOrgAssoc.DTOBasic>();
+        private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileSwitchAssoc.DTOBasic> CmdLoadSwitches = NewRelatedLoad<Unique.DTO.Table.ProfileSwitchAssoc.DTOBasic>();
 
         private static StandardLoadByRelatedGuid<T> NewRelatedLoad<T>() where T : Unique.CoreBase.DTO.IDTOBase, new()
         {
@@ -32,6 +33,7 @@ namespace Unique.Framework.Security.Data
             userModel.IsSystemAdministrator = dtoSubscriber.IsPortalAdministrator;
             userModel.ProfileAssoc.Clear();
             userModel.OrgAssoc.Clear();
+            userModel.Switches.Clear();
 
             if (!dtoSubscriber.ProfileGUID.HasValue || dtoSubscriber.ProfileGUID.Value == Guid.Empty)
                 return;
@@ -66,6 +68,9 @@ namespace Unique.Framework.Security.Data
                 userModel.OrgAssoc.Add(dtoOrg.OrganizationGUID);
             profile.LimitByOrg = userModel.OrgAssoc.Count > 0;
 
+            foreach (var dtoSwitch in this.CmdLoadSwitches.LoadAll(profileGuid))
+                userModel.Switches.Add(dtoSwitch.SwitchGUID);
+
             userModel.ProfileAssoc.Add(profile);
         }
 
@@ -77,6 +82,8 @@ namespace Unique.Framework.Security.Data
             this.CmdLoadActions = null;
             ObjectHelper.DisposeExistingObject(this.CmdLoadMenus);
             this.CmdLoadMenus = null;
+            ObjectHelper.DisposeExistingObject(this.CmdLoadSwitches);
+            this.CmdLoadSwitches = null;
             ObjectHelper.DisposeExistingObject(this.CmdLoadSites);
             this.CmdLoadSites = null;
             ObjectHelper.DisposeExistingObject(this.CmdLoadOrgs);

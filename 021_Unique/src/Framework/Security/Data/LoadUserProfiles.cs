@@ -33,6 +33,7 @@ namespace Unique.Framework.Security.Data
         {
             userModel.ProfileAssoc.Clear();
             userModel.OrgAssoc.Clear();
+            userModel.Switches.Clear();
             if (userModel.UserGUID == Guid.Empty)
                 return;
 

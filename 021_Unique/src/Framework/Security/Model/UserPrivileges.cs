@@ -20,6 +20,7 @@ namespace Unique.Framework.Security.Model
             OrgAssoc = new HashSet<Guid>();
             AccountAssoc = new HashSet<Guid>();
             WorkCenters = new HashSet<Guid>();
+            Switches = new HashSet<Guid>();
             BetaFeatures = new BetaFeatures();
         }
 
@@ -49,6 +50,11 @@ namespace Unique.Framework.Security.Model
         public HashSet<Guid> OrgAssoc { get; private set; }
         public HashSet<Guid> AccountAssoc { get; private set; }
         public HashSet<Guid> WorkCenters { get; private set; }
+        /// <summary>
+        /// The switches the user's profiles are associated with (ProfileSwitchAssoc); the user may
+        /// change the sync schedules of these switches.
+        /// </summary>
+        public HashSet<Guid> Switches { get; private set; }
         public BetaFeatures BetaFeatures { get; private set; }
 
         /// <summary>The sites of every profile the user holds.</summary>

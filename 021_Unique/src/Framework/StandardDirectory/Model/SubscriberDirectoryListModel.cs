@@ -4,14 +4,10 @@ using System.Linq;
 using System.Data;
 using System.Data.SqlClient;
 
-using Unique.CoreBase.Model;
 using Unique.Utilities;
-using Unique.CoreBase.DAL;
-using Unique.CoreBase.DAL.Transfer;
 
 using Unique.DTO.Table.CALTETIXUser;
 using Unique.DTO.Table.CALTETIXUserAddressAssoc;
-using Unique.Framework.Common.Address.Model;
 using Unique.CoreBase.DTO.Transfer;
 
 namespace Unique.Framework.StandardDirectory.Model

@@ -49,6 +49,16 @@ namespace Unique.Framework.StandardDirectory.Model
             set { m_relatedModelState = value; }
         }
 
+        /// <summary>
+        /// The subscribers of the directory as its loaded model state carries them (client side);
+        /// null when none were loaded.
+        /// </summary>
+        public SubscriberDirectoryListModel GetSubscriberDirectoryListModel()
+        {
+            if (m_relatedModelState == null) return null;
+            return SubscriberDirectoryListModel.GetModel(m_relatedModelState);
+        }
+
         public void SerializeJSON(ModelState modelState)
         {
             modelState.HashTable[JsonKey] = JsonConvert.SerializeObject(this);

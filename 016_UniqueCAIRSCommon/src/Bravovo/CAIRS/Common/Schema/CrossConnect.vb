@@ -133,6 +133,8 @@ Namespace Global.Unique.CAIRS.Common.Schema
             m_DbFields.Add(New DBField(TableName, Fields.Working.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The working state of the connectivity (named by the client's connectivity control)."))
             m_DbFields.Add(New DBField(TableName, Fields.TerminalName.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The terminal name shown on the connectivity header (named by the client's connectivity control)."))
             m_DbFields.Add(New DBField(TableName, Fields.ParentConnectivityGuid.ToString, False, GetType(Guid), p_fieldDescription:="The connectivity this one was split off from (named by the client's connectivity control)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Side.ToString, False, GetType(Byte), p_fieldDescription:="The side of the connectivity (named by the client's building terminal details, which starts new rows at 2)."))
+            m_DbFields.Add(New DBField(TableName, Fields.Quantity.ToString, False, GetType(Integer), p_fieldDescription:="The quantity of the connectivity (named by the client's building terminal details, which starts new rows at 1)."))
             Return m_DbFields
         End Function
 
@@ -421,6 +423,8 @@ Namespace Global.Unique.CAIRS.Common.Schema
             Working
             TerminalName
             ParentConnectivityGuid
+            Side
+            Quantity
         End Enum
     End Class
 End Namespace
