@@ -2,10 +2,6 @@
 ''' The program's entry point, the start-up flags that the command line sets and the placing of
 ''' windows over the main window.
 ''' </summary>
-''' <remarks>
-''' Sub Main and the members typed by the main window (FrmMenu, CAIRSMenu) build once the start
-''' path compiles: the project defines CLIENT_START_PATH then (see CAIRS.vbproj).
-''' </remarks>
 Public Module Main
 
     Public Property DebugMode As Boolean
@@ -31,7 +27,6 @@ Public Module Main
         End Get
     End Property
 
-#If CLIENT_START_PATH Then
     Public Sub Main()
         ' HELP is printed for a console as well, since the help box needs a screen to be read.
         If Code.LocalSettings.UserNeedsHelp Then Console.Out.Write(Code.CommandLineManager.CommandArgs.GetHelpText())
@@ -98,11 +93,6 @@ Public Module Main
         If MenuForm IsNot Nothing AndAlso Not MenuForm.IsDisposed AndAlso MenuForm.WindowState <> FormWindowState.Minimized Then Return MenuForm.Bounds
         Return Screen.PrimaryScreen.WorkingArea
     End Function
-#Else
-    Private Function MainWindowBounds() As Rectangle
-        Return Screen.PrimaryScreen.WorkingArea
-    End Function
-#End If
 
     ''' <summary>The left edge that centres a window of this width over the main window.</summary>
     Public Function PositionFormGetLeft(ByVal width As Integer) As Integer
