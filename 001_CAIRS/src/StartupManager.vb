@@ -34,10 +34,12 @@ Public Class StartupManager
     Public Function Launch() As FrmMenu
         ' Start with DipSplash form and status image
         splashScreen.Show()
-        ' The splash screen is closed even if startup throws. When startup stops early,
-        ' m_frmMain is still Nothing and the caller receives Nothing.
+        ' The splash screen is closed even if startup throws; the error is shown. When startup stops
+        ' early, m_frmMain is still Nothing and the caller receives Nothing.
         Try
             PerformStartup()
+        Catch ex As Exception
+            DisplayMessage.ShowErrorForm(Nothing, ex, ExceptionMessageBoxSymbol.Error, "")
         Finally
             splashScreen.Close()
             splashScreen = Nothing
@@ -134,7 +136,7 @@ Public Class StartupManager
         ' the same HashTable.
         Dim msLoadAllSettings As New ModelState("Maintenance.GetAllSystemSettings")
         msLoadAllSettings.HashTable("Security_Logout") = True
-        WinController.TransferControl(msLoadAllSettings)
+        WinController.TransferControlNoUI(msLoadAllSettings)
         Dim allSystemSettings As Model.SettingManager = LoadClient.LoadSystemSettings(msLoadAllSettings)
         ApplicationData.Settings = allSystemSettings
         ApplicationData.UserSettings = CType(msLoadAllSettings.HashTable("UserSettings"), Unique.Framework.User.UserSettingsModel)
@@ -258,7 +260,7 @@ Public Class StartupManager
     Private Function LoadPrivileges() As Boolean
         Dim mstate As New ModelState("Maintenance.UserLogin")
         Try
-            WinController.TransferControl(mstate)
+            WinController.TransferControlNoUI(mstate)
             ApplicationData.Privileges = CType(mstate.HashTable("Privileges"), Privileges)
             ApplicationData.MenuCustomization = CType(mstate.HashTable("DataSet"), DataSet).Tables(New Schema.MenuCustomization().TableName)
 
