@@ -43,20 +43,15 @@ namespace UniqueSFTPClient
 
             try
             {
-                // ASCII encoding replaces every non-ASCII character with '?', so only 7-bit text
-                // reaches the server unchanged.
-                var dataPacket = System.Text.Encoding.ASCII.GetBytes(data);
-                // Connect runs on every call, so a second write on the same instance reaches
-                // Connect while the client is still connected and ends in the catch.
-                SftpClient.Connect();
+                var dataPacket = System.Text.Encoding.UTF8.GetBytes(data);
+                if (!SftpClient.IsConnected) SftpClient.Connect();
 
-                // OpenWrite does not truncate: a shorter payload overwrites only the start of an
-                // existing file and leaves its old tail in place.
-                using (var sr = SftpClient.OpenWrite(path))
+                using (var sr = SftpClient.Open(path, FileMode.Create, FileAccess.Write))
                 {
                     sr.Write(dataPacket, 0, dataPacket.Length);
                     
                 }
+                Status.Update("Wrote " + dataPacket.Length + " bytes to " + path, State.complete);
                 
 
             }
@@ -79,16 +74,17 @@ namespace UniqueSFTPClient
 
             try
             {
-                var dataPacket = System.Text.Encoding.ASCII.GetBytes(data);
-                SftpClient.Connect();
+                var dataPacket = System.Text.Encoding.UTF8.GetBytes(data);
+                if (!SftpClient.IsConnected) SftpClient.Connect();
 
-                using (var sr = SftpClient.OpenWrite(path))
+                using (var sr = SftpClient.Open(path, FileMode.Create, FileAccess.Write))
                 {
                     // Wait blocks until the write completes, so this method is synchronous despite
                     // its name.
                     sr.WriteAsync(dataPacket, 0, dataPacket.Length).Wait();
 
                 }
+                Status.Update("Wrote " + dataPacket.Length + " bytes to " + path, State.complete);
 
             }
             catch (Exception ex)
@@ -103,14 +99,15 @@ namespace UniqueSFTPClient
 
             try
             {
-                var dataPacket = System.Text.Encoding.ASCII.GetBytes(data);
-                SftpClient.Connect();
+                var dataPacket = System.Text.Encoding.UTF8.GetBytes(data);
+                if (!SftpClient.IsConnected) SftpClient.Connect();
 
                 using (var sr = SftpClient.Open(path, FileMode.Append, FileAccess.Write))
                 {
                     sr.Write(dataPacket, 0, dataPacket.Length);
 
                 }
+                Status.Update("Appended " + dataPacket.Length + " bytes to " + path, State.complete);
                 
 
             }
@@ -125,9 +122,8 @@ namespace UniqueSFTPClient
         {
             try
             {
-                SftpClient.Connect();
-
-                
+                if (!SftpClient.IsConnected) SftpClient.Connect();
+                Status.Update("Connected to " + SftpClient.ConnectionInfo.Host, State.idle);
                 return true;
             }
             catch (Exception)
