@@ -215,7 +215,7 @@ Partial Public Class SwitchSync
             strLCC = value
             Dim cmd1 As DAOHelper.DAOCommandBuilder
             cmd1 = New DAOHelper.DAOCommandBuilder(daoHelper)
-            cmd1.AddRawSQLText("SELECT " & Common.Schema.SwitchClassOfRestriction.Fields.GUID.ToString & " FROM SwitchClassOfRestriction WHERE ")
+            cmd1.AddRawSQLText("SELECT " & Common.Schema.SwitchClassOfRestriction.Fields.GUID.ToString & " FROM Switch_Class_Of_Restriction WHERE ")
             cmd1.AddSQLExpression(Schema.SwitchClassOfRestriction.Fields.SwitchGUID.ToString, "=", SwitchGUID, DbType.Guid)
             cmd1.AddRawSQLText(" AND ")
             cmd1.AddSQLExpression(Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString, "=", value, DbType.String)

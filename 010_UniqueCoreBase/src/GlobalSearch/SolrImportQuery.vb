@@ -475,10 +475,10 @@ Namespace GlobalSearch
             ' per switch. It depends on the parent entity keeping that name and returning a column
             ' called GUID.
             s.Add(SolrConstants.Entity.SwitchSite, <Query>
-                                SELECT SwitchSiteAssoc.SiteGUID, Site.Site as SecondarySearchField_Site
-                                FROM SwitchSiteAssoc INNER JOIN
-                                Site ON SwitchSiteAssoc.SiteGUID = Site.GUID
-                                WHERE SwitchSiteAssoc.SwitchGUID = '${Switch.GUID}'
+                                SELECT SwitchSiteAssociation.SiteGUID, Site.Site as SecondarySearchField_Site
+                                FROM SwitchSiteAssociation INNER JOIN
+                                Site ON SwitchSiteAssociation.SiteGUID = Site.GUID
+                                WHERE SwitchSiteAssociation.SwitchGUID = '${Switch.GUID}'
                              </Query>, Nothing, Nothing, Nothing)
             ' The state join also requires the state's country to match the listing's country. A
             ' listing whose state belongs to another country gets a null state rather than a wrong

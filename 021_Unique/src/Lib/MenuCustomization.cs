@@ -12,7 +12,7 @@ namespace Unique.Lib
                 /// and MenuKey matches the name used in LastReportByUser.
                 /// </summary>
                 public static readonly string[] Fields = { "GUID", "MenuKey", "Custom_Menu_Name", "Custom_Menu_Help", "Visible", "DefaultValue" };
-                public const string TableName = "MenuCustomization";
+                public const string TableName = "System_Menu_Customization";
                 public static class Field
                 {
                     public const string GUID = "GUID";

@@ -13,7 +13,7 @@ namespace Unique.DTO.Table
 		/// </summary>
 		public class SchemaDef // without editor
 		{
-			public const string TableOrViewName = "BulkImportProjectWorkOrderDefault";
+			public const string TableOrViewName = "tblBulkImportProjectWorkOrderDefault";
 			public const string FdGUID = "GUID";
 			public const string FdBulkImportProjectGUID = "BulkImportProjectGUID";
 			public const string FdGeneralOrderNumber = "General_Order_Number";
@@ -71,7 +71,7 @@ namespace Unique.DTO.Table
 
 		/// <summary>
 		/// Returns the same names as SchemaDef, one method per column. Each method gives the bare
-		/// column name by default, or the name prefixed with "BulkImportProjectWorkOrderDefault."
+		/// column name by default, or the name prefixed with "tblBulkImportProjectWorkOrderDefault."
 		/// when includeTableName is true. Renaming a column means changing the SchemaDef constant
 		/// and the string here together.
 		/// </summary>
@@ -82,12 +82,12 @@ namespace Unique.DTO.Table
 			/// </summary>
 			public string TableOrViewName()
 			{
-				return "BulkImportProjectWorkOrderDefault";
+				return "tblBulkImportProjectWorkOrderDefault";
 			}
 			
 			/// <summary>
 			/// FnGUID() gives "GUID" and FnGUID(true) gives
-			/// "BulkImportProjectWorkOrderDefault.GUID". The prefix is the unaliased table name, so
+			/// "tblBulkImportProjectWorkOrderDefault.GUID". The prefix is the unaliased table name, so
 			/// it does not fit a query that gives the table an alias.
 			/// </summary>
 			public string FnGUID(bool includeTableName = false)
@@ -97,7 +97,7 @@ namespace Unique.DTO.Table
 				// name in this table is made only of letters, digits and underscores.
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -107,7 +107,7 @@ namespace Unique.DTO.Table
 				string fieldName = "BulkImportProjectGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -115,14 +115,14 @@ namespace Unique.DTO.Table
 			/// <summary>
 			/// The underscores are part of the column name, so this returns "General_Order_Number",
 			/// not "GeneralOrderNumber". The qualified form is
-			/// "BulkImportProjectWorkOrderDefault.General_Order_Number".
+			/// "tblBulkImportProjectWorkOrderDefault.General_Order_Number".
 			/// </summary>
 			public string FnGeneralOrderNumber(bool includeTableName = false)
 			{
 				string fieldName = "General_Order_Number";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -132,7 +132,7 @@ namespace Unique.DTO.Table
 				string fieldName = "SiteGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -142,7 +142,7 @@ namespace Unique.DTO.Table
 				string fieldName = "WorkFlowGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -152,7 +152,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Description";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -166,7 +166,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Open_Date";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -176,7 +176,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Close_Date";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -186,7 +186,7 @@ namespace Unique.DTO.Table
 				string fieldName = "BuildingGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -196,7 +196,7 @@ namespace Unique.DTO.Table
 				string fieldName = "SwitchGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -206,7 +206,7 @@ namespace Unique.DTO.Table
 				string fieldName = "OrganizationGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -216,7 +216,7 @@ namespace Unique.DTO.Table
 				string fieldName = "SubscriberGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -226,7 +226,7 @@ namespace Unique.DTO.Table
 				string fieldName = "CustomerCodeGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -236,7 +236,7 @@ namespace Unique.DTO.Table
 				string fieldName = "AccountGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -250,7 +250,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Alternate_Order_Number";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -260,7 +260,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Contact_Name";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -270,7 +270,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Contact_Phone";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -284,7 +284,7 @@ namespace Unique.DTO.Table
 				string fieldName = "TCOGuid";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -294,7 +294,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Due_Date";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -304,7 +304,7 @@ namespace Unique.DTO.Table
 				string fieldName = "WorkOrderCategoryGUID";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -314,7 +314,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Note_Subject";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -324,7 +324,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Note_Text";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -334,14 +334,14 @@ namespace Unique.DTO.Table
 				string fieldName = "Note_Category";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
 
 			/// <summary>
 			/// The misc columns run from 1 to 30 without zero-padding. FnOrderTroubleMisc7(true)
-			/// gives "BulkImportProjectWorkOrderDefault.Order_Trouble_Misc_7", and
+			/// gives "tblBulkImportProjectWorkOrderDefault.Order_Trouble_Misc_7", and
 			/// FnOrderTroubleMisc10() gives "Order_Trouble_Misc_10".
 			/// </summary>
 			public string FnOrderTroubleMisc1(bool includeTableName = false)
@@ -349,7 +349,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_1";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -359,7 +359,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_2";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -369,7 +369,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_3";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -379,7 +379,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_4";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -389,7 +389,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_5";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -399,7 +399,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_6";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -409,7 +409,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_7";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -419,7 +419,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_8";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -429,7 +429,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_9";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -439,7 +439,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_10";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -449,7 +449,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_11";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -459,7 +459,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_12";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -469,7 +469,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_13";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -479,7 +479,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_14";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -489,7 +489,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_15";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -499,7 +499,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_16";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -509,7 +509,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_17";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -519,7 +519,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_18";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -529,7 +529,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_19";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -539,7 +539,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_20";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -549,7 +549,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_21";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -559,7 +559,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_22";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -569,7 +569,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_23";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -579,7 +579,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_24";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -589,7 +589,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_25";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -599,7 +599,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_26";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -609,7 +609,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_27";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -619,7 +619,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_28";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -629,7 +629,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_29";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}
@@ -643,7 +643,7 @@ namespace Unique.DTO.Table
 				string fieldName = "Order_Trouble_Misc_30";
 				if (includeTableName)
 				{
-					fieldName = "BulkImportProjectWorkOrderDefault." + fieldName;
+					fieldName = "tblBulkImportProjectWorkOrderDefault." + fieldName;
 				}
 				return fieldName;
 			}

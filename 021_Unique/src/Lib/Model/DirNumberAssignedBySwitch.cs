@@ -9,7 +9,7 @@ namespace Unique.Lib.Model
         /// </summary>
         public static class DirNumberAssignedBySwitch
         {
-            public const string TableName = "DirNumberAssignedBySwitch";
+            public const string TableName = "DirectoryNumberAssignedBySwitch";
 
             public static readonly string[] Fields = {
                   Field.GUID

@@ -9,7 +9,7 @@ namespace Unique.Lib.Model
         /// </summary>
         public static class DirNumberAvailableBySwitch
         {
-            public const string TableName = "DirNumberAvailableBySwitch";
+            public const string TableName = "DirectoryNumberAvailableBySwitch";
 
             public static readonly string[] Fields = {
                   Field.GUID

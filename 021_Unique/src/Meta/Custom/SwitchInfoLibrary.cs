@@ -163,7 +163,7 @@ namespace Unique.Meta.Custom
             sql.Append("join Switch s on ssd.SwitchGUID = s.GUID");
             sql.Append("left join StandardSetCiscoPhoneAssoc sscpa on ssd.GUID = sscpa.StandardSetDeviceGUID");
             sql.Append("left join CiscoPhone cp on sscpa.CiscoPhoneGuid = cp.GUID");
-            sql.Append("left join CiscoGatewayMember cgm on cp.GatewayMemberGuid = cgm.GUID");
+            sql.Append("left join Cisco_Gateway_Member cgm on cp.GatewayMemberGuid = cgm.GUID");
             sql.Append("left join CiscoCtiRoutePoint ccrp on sscpa.CiscoCtiGuid = ccrp.GUID");
             sql.Append("where ssd.GUID = @0", standardSetDeviceGUID);
 

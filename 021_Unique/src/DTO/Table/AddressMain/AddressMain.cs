@@ -8,7 +8,7 @@ namespace Unique.DTO.Table.AddressMain
 {
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "Address_Main";
+		public const string TableOrViewName = "Address";
 		public const string FdGUID = "GUID";
 		public const string FdAddressLabel = "Address_Label";
 		public const string FdStreet = "Street";
@@ -22,17 +22,17 @@ namespace Unique.DTO.Table.AddressMain
 
 	/// <summary>
 	/// The table name is Address_Main, with an underscore, while the namespace is AddressMain. So
-	/// FnStreet(true) gives "Address_Main.Street".
+	/// FnStreet(true) gives "Address.Street".
 	/// </summary>
 	public class SchemaName
 	{
-		public string TableOrViewName() { return "Address_Main";}
+		public string TableOrViewName() { return "Address";}
 		public string FnGUID(bool includeTableName = false) 
 		{
 		    string fieldName = "GUID";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -41,7 +41,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "Address_Label";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -50,7 +50,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "Street";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -59,7 +59,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "City";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -68,7 +68,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "State_Province";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -77,7 +77,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "Zip_Postal";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -86,7 +86,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "ZipPlus4";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -95,7 +95,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "Country_Region";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -104,7 +104,7 @@ namespace Unique.DTO.Table.AddressMain
 		    string fieldName = "Address_Type";
 		    if (includeTableName)
 		    {
-		        fieldName = "Address_Main" + "." + fieldName;
+		        fieldName = "Address" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -115,8 +115,8 @@ namespace Unique.DTO.Table.AddressMain
 	/// loaded nor saved. It is also skipped by IsMatch unless added there by hand.
 	/// </summary>
 	[Serializable]
-	[TableOrView("Address_Main")]
-	[TableName("Address_Main")]
+	[TableOrView("Address")]
+	[TableName("Address")]
 	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField

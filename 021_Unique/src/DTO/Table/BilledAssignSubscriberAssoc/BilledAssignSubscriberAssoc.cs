@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.BilledAssignSubscriberAssoc
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "BilledAssignSubscriberAssoc";
+        public const string TableOrViewName = "BilledAssignmentSubscriberAssoc";
             public const string FdBilledAssignmentGUID = "BilledAssignmentGUID";
             public const string FdSubscriberGUID = "SubscriberGUID";
         }
@@ -28,7 +28,7 @@ namespace Unique.DTO.Table.BilledAssignSubscriberAssoc
         }
             /// <summary>
             /// Example: FnBilledAssignmentGUID(true) returns
-            /// "BilledAssignSubscriberAssoc.BilledAssignmentGUID", and with false it returns the
+            /// "BilledAssignmentSubscriberAssoc.BilledAssignmentGUID", and with false it returns the
             /// bare column name.
             /// </summary>
             public string FnBilledAssignmentGUID(bool includeTableName = false)
@@ -36,7 +36,7 @@ namespace Unique.DTO.Table.BilledAssignSubscriberAssoc
                 string retVal = "BilledAssignmentGUID";
                 if (includeTableName)
                 {
-                    retVal = "BilledAssignSubscriberAssoc." + retVal;
+                    retVal = "BilledAssignmentSubscriberAssoc." + retVal;
                 }
                 return retVal;
             }
@@ -45,7 +45,7 @@ namespace Unique.DTO.Table.BilledAssignSubscriberAssoc
                 string retVal = "SubscriberGUID";
                 if (includeTableName)
                 {
-                    retVal = "BilledAssignSubscriberAssoc." + retVal;
+                    retVal = "BilledAssignmentSubscriberAssoc." + retVal;
                 }
                 return retVal;
             }
@@ -59,8 +59,8 @@ namespace Unique.DTO.Table.BilledAssignSubscriberAssoc
     /// column.
     /// </summary>
     [Serializable]
-    [TableOrView("BilledAssignSubscriberAssoc")]
-    [TableName("BilledAssignSubscriberAssoc")]
+    [TableOrView("BilledAssignmentSubscriberAssoc")]
+    [TableName("BilledAssignmentSubscriberAssoc")]
     [Unique.Lib.NPoco.PrimaryKey("SubscriberGUID")]
     [ExplicitColumns]
     public class DTOBasic: IDTOBase

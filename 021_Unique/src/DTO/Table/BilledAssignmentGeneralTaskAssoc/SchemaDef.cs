@@ -1,6 +1,6 @@
 namespace Unique.DTO.Table.BilledAssignmentGeneralTaskAssoc {
     public class SchemaDef {
-        public const string TableOrViewName = "BilledAssignmentGeneralTaskAssoc";
+        public const string TableOrViewName = "BilledAssignment_IU_General_Task_Main";
 
 
         #region Field Name Constants

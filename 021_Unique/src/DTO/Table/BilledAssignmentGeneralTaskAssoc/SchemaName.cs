@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.BilledAssignmentGeneralTaskAssoc {
         
         /// <summary>
         /// With includeTableName true this gives
-        /// "BilledAssignmentGeneralTaskAssoc.BilledAssignmentGUID", for queries where joined tables
+        /// "BilledAssignment_IU_General_Task_Main.BilledAssignmentGUID", for queries where joined tables
         /// share column names.
         /// </summary>
         public string FnBilledAssignmentGUID(bool includeTableName = false) {

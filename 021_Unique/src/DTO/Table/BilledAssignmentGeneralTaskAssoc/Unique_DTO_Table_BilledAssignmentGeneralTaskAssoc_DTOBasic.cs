@@ -17,8 +17,8 @@ namespace Unique.DTO.Table.BilledAssignmentGeneralTaskAssoc
 /// carry a Column attribute, so a new property without one is never read or written.
 /// </summary>
 [Serializable]		
-[TableOrViewAttribute("BilledAssignmentGeneralTaskAssoc")]
-[TableName("BilledAssignmentGeneralTaskAssoc")]
+[TableOrViewAttribute("BilledAssignment_IU_General_Task_Main")]
+[TableName("BilledAssignment_IU_General_Task_Main")]
 [Unique.Lib.NPoco.PrimaryKey("GeneralTaskGUID")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase 

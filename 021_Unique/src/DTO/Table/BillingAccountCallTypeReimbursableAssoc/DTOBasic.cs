@@ -17,7 +17,7 @@ namespace Unique.DTO.Table.BillingAccountCallTypeReimbursableAssoc
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "BillingAccountCallTypeReimbursableAssoc";
+        public const string TableOrViewName = "BillingAccountCallTypeAssoc";
         public const string FdGUID = "GUID";
         public const string FdBillingAccountGUID = "BillingAccountGUID";
         public const string FdCallTypeGUID = "CallTypeGUID";
@@ -26,10 +26,10 @@ namespace Unique.DTO.Table.BillingAccountCallTypeReimbursableAssoc
 
     public class SchemaName
     {
-        public string TableOrViewName() { return "BillingAccountCallTypeReimbursableAssoc"; }
+        public string TableOrViewName() { return "BillingAccountCallTypeAssoc"; }
         /// <summary>
         /// With true, the name gets the table prefix. For example, FnCallTypeGUID(true) returns
-        /// "BillingAccountCallTypeReimbursableAssoc.CallTypeGUID".
+        /// "BillingAccountCallTypeAssoc.CallTypeGUID".
         /// </summary>
         public string FnGUID(bool includeTableName = false) { string fdName = "GUID"; if (includeTableName) { fdName = TableOrViewName() + "." + fdName; } return fdName; }
         public string FnBillingAccountGUID(bool includeTableName = false) { string fdName = "BillingAccountGUID"; if (includeTableName) { fdName = TableOrViewName() + "." + fdName; } return fdName; }
@@ -44,8 +44,8 @@ namespace Unique.DTO.Table.BillingAccountCallTypeReimbursableAssoc
     /// service is optional.
     /// </summary>
     [Serializable]
-    [TableOrView("BillingAccountCallTypeReimbursableAssoc")]
-    [TableName("BillingAccountCallTypeReimbursableAssoc")]
+    [TableOrView("BillingAccountCallTypeAssoc")]
+    [TableName("BillingAccountCallTypeAssoc")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
 

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.BillingPaymentAssoc
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "BillingPaymentAssoc";
+        public const string TableOrViewName = "BillingPaymenetAssoc";
 
         public const string FdGUID = "GUID";
         public const string FdTransactionID = "TransactionID";
@@ -36,7 +36,7 @@ namespace Unique.DTO.Table.BillingPaymentAssoc
 
         /// <summary>
         /// Returns the bare column name, or with includeTableName set the name qualified by the
-        /// table. For example, FnGUID(true) gives "BillingPaymentAssoc.GUID".
+        /// table. For example, FnGUID(true) gives "BillingPaymenetAssoc.GUID".
         /// </summary>
         public string FnGUID( bool includeTableName = false )
         {

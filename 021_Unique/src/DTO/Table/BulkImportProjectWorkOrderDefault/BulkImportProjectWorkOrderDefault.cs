@@ -14,8 +14,8 @@ namespace Unique.DTO.Table.BulkImportProjectWorkOrderDefault
     /// reflection layer, and both must name the same column.
     /// </summary>
     [Serializable]
-    [TableOrViewAttribute("BulkImportProjectWorkOrderDefault")]
-    [TableName("BulkImportProjectWorkOrderDefault")]
+    [TableOrViewAttribute("tblBulkImportProjectWorkOrderDefault")]
+    [TableName("tblBulkImportProjectWorkOrderDefault")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField

@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.CiscoDataChange
     /// attribute, so a new property needs both attributes.
     /// </summary>
     [Serializable]
-    [TableOrView(@"CiscoDataChange")]
-    [Lib.NPoco.TableName(@"CiscoDataChange")]
+    [TableOrView(@"Cisco_Data_Change")]
+    [Lib.NPoco.TableName(@"Cisco_Data_Change")]
     [Lib.NPoco.PrimaryKey("GUID")]
     [Lib.NPoco.ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField

@@ -8,7 +8,7 @@ namespace Unique.DTO.Table.CiscoDataChange
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = @"CiscoDataChange";
+        public const string TableOrViewName = @"Cisco_Data_Change";
 
         public const string FdGUID = "GUID";
         public const string FdSwitchGuid = "SwitchGuid";

@@ -14,11 +14,11 @@ namespace Unique.DTO.Table.CiscoDataChange
         /// </summary>
         public string TableOrViewName()
         {
-            return (@"CiscoDataChange");
+            return (@"Cisco_Data_Change");
         }
 
         /// <summary>
-        /// With includeTableName true this returns "CiscoDataChange.GUID", otherwise just "GUID".
+        /// With includeTableName true this returns "Cisco_Data_Change.GUID", otherwise just "GUID".
         /// The other methods follow the same pattern and add no quoting or escaping.
         /// </summary>
         public string FnGUID(bool includeTableName = false)
@@ -26,7 +26,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "GUID";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }
@@ -36,7 +36,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "SwitchGuid";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }
@@ -46,7 +46,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "Last_Update_Date";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }
@@ -56,7 +56,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "Queue_Id";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }
@@ -66,7 +66,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "First_Change_Id";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }
@@ -76,7 +76,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "Last_Change_Id";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }
@@ -86,7 +86,7 @@ namespace Unique.DTO.Table.CiscoDataChange
             string fieldName = "Next_Start_Change_Id";
 
             if (includeTableName == true)
-                return (@"CiscoDataChange" + "." + fieldName);
+                return (@"Cisco_Data_Change" + "." + fieldName);
 
             return (fieldName);
         }

@@ -15,8 +15,8 @@ namespace Unique.DTO.Table.CiscoGatewayMember
     /// attribute are read or written, so Copy is never treated as a column.
     /// </summary>
     [Serializable]
-    [TableOrView("CiscoGatewayMember")]
-    [TableName("CiscoGatewayMember")]
+    [TableOrView("Cisco_Gateway_Member")]
+    [TableName("Cisco_Gateway_Member")]
     [NPocoMap.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic :IDTOBase, GUIDField

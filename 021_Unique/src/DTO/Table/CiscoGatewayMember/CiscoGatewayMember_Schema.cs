@@ -9,7 +9,7 @@ namespace Unique.DTO.Table.CiscoGatewayMember
      /// </summary>
      public class SchemaDef
      {
-        public const string TableOrViewName = "CiscoGatewayMember";     
+        public const string TableOrViewName = "Cisco_Gateway_Member";     
         public const string FdGUID = "GUID";     
         public const string FdCiscoGatewayGuid = "CiscoGatewayGuid";     
         public const string FdSlot = "Slot";     
@@ -24,49 +24,49 @@ namespace Unique.DTO.Table.CiscoGatewayMember
     /// </summary>
     public class SchemaName
     {
-      public string TableOrViewName() { return "CiscoGatewayMember"; }
+      public string TableOrViewName() { return "Cisco_Gateway_Member"; }
 
       /// <summary>
-      /// With true this returns "CiscoGatewayMember.GUID". The default false gives "GUID".
+      /// With true this returns "Cisco_Gateway_Member.GUID". The default false gives "GUID".
       /// </summary>
       public string FnGUID(bool includeTableName = false) 
       {
         var name = "GUID";
-        if (includeTableName) name = "CiscoGatewayMember" + "." + name;	
+        if (includeTableName) name = "Cisco_Gateway_Member" + "." + name;	
         return name;
       }
       public string FnCiscoGatewayGuid(bool includeTableName = false) 
       {
         var name = "CiscoGatewayGuid";
-        if (includeTableName) name = "CiscoGatewayMember" + "." + name;	
+        if (includeTableName) name = "Cisco_Gateway_Member" + "." + name;	
         return name;
       }
       /// <summary>
-      /// With true the slot column becomes "CiscoGatewayMember.Slot". Subunit and Port follow the
+      /// With true the slot column becomes "Cisco_Gateway_Member.Slot". Subunit and Port follow the
       /// same pattern.
       /// </summary>
       public string FnSlot(bool includeTableName = false) 
       {
         var name = "Slot";
-        if (includeTableName) name = "CiscoGatewayMember" + "." + name;	
+        if (includeTableName) name = "Cisco_Gateway_Member" + "." + name;	
         return name;
       }
       public string FnSubunit(bool includeTableName = false) 
       {
         var name = "Subunit";
-        if (includeTableName) name = "CiscoGatewayMember" + "." + name;	
+        if (includeTableName) name = "Cisco_Gateway_Member" + "." + name;	
         return name;
       }
       public string FnPort(bool includeTableName = false) 
       {
         var name = "Port";
-        if (includeTableName) name = "CiscoGatewayMember" + "." + name;	
+        if (includeTableName) name = "Cisco_Gateway_Member" + "." + name;	
         return name;
       }
       public string FnCucmMemberId(bool includeTableName = false) 
       {
         var name = "CucmMemberId";
-        if (includeTableName) name = "CiscoGatewayMember" + "." + name;	
+        if (includeTableName) name = "Cisco_Gateway_Member" + "." + name;	
         return name;
       }
     }

@@ -13,40 +13,40 @@ namespace Unique.DTO.Table.CiscoMlppAndConfidentialAccessLevelInformationGroup
     /// </summary>
     public class SchemaName
     {
-      public string TableOrViewName() { return "CiscoMlppAndConfidentialAccessLevelInformationGroup"; }
+      public string TableOrViewName() { return "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group"; }
 
       /// <summary>
-      /// Passing true gives "CiscoMlppAndConfidentialAccessLevelInformationGroup.GUID", which
+      /// Passing true gives "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group.GUID", which
       /// qualifies the column in joined queries. The default gives "GUID".
       /// </summary>
       public string FnGUID(bool includeTableName = false) 
       {
         var name = "GUID";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
       public string FnCiscoPhoneGuid(bool includeTableName = false) 
       {
         var name = "CiscoPhoneGuid";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
       public string FnMlppDomainGuid(bool includeTableName = false) 
       {
         var name = "MlppDomainGuid";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
       public string FnMlppIndicationGuid(bool includeTableName = false) 
       {
         var name = "MlppIndicationGuid";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
       public string FnMlppPreemptionGuid(bool includeTableName = false) 
       {
         var name = "MlppPreemptionGuid";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
       public string FnConfidentialAccessMode(bool includeTableName = false) 
@@ -54,13 +54,13 @@ namespace Unique.DTO.Table.CiscoMlppAndConfidentialAccessLevelInformationGroup
         // The column name has underscores but the property is ConfidentialAccessMode. This string
         // and both Column attributes must name the same column.
         var name = "Confidential_Access_Mode";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
       public string FnConfidentialAccessLevelGuid(bool includeTableName = false) 
       {
         var name = "ConfidentialAccessLevelGuid";
-        if (includeTableName) name = "CiscoMlppAndConfidentialAccessLevelInformationGroup" + "." + name;	
+        if (includeTableName) name = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group" + "." + name;	
         return name;
       }
     }
@@ -70,8 +70,8 @@ namespace Unique.DTO.Table.CiscoMlppAndConfidentialAccessLevelInformationGroup
     /// without that attribute is neither read nor written.
     /// </summary>
     [Serializable()]
-    [TableOrView("CiscoMlppAndConfidentialAccessLevelInformationGroup")]
-    [Lib.NPoco.TableName("CiscoMlppAndConfidentialAccessLevelInformationGroup")]
+    [TableOrView("Cisco_Mlpp_and_Confidential_Access_Level_Information_Group")]
+    [Lib.NPoco.TableName("Cisco_Mlpp_and_Confidential_Access_Level_Information_Group")]
     [Lib.NPoco.PrimaryKey("GUID")]
     [Lib.NPoco.ExplicitColumns]
     public class DTOBasic : IDTOBase,GUIDField

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.CiscoMlppAndConfidentialAccessLevelInformationGroup {
   /// </summary>
   public class SchemaDef {
     // Table/View/Function name
-    public const string TableOrViewName = "CiscoMlppAndConfidentialAccessLevelInformationGroup";
+    public const string TableOrViewName = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group";
 
     // Fields in the Database
     public const string FdGUID = "GUID";

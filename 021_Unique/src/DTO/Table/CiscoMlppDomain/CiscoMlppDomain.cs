@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.CiscoMlppDomain {
   /// </summary>
   public class SchemaDef {
     // Table/View/Function name
-    public const string TableOrViewName = "CiscoMlppDomain";
+    public const string TableOrViewName = "Cisco_MLPP_Domain";
 
     // Fields in the Database
     public const string FdGUID = "GUID";
@@ -30,25 +30,25 @@ namespace Unique.DTO.Table.CiscoMlppDomain {
   /// </summary>
   public class SchemaName {
     public string TableOrViewName() {
-      return @"CiscoMlppDomain";
+      return @"Cisco_MLPP_Domain";
     } // TableOrViewName
     public string FnGUID(bool includeTableName = false) {
       string output = "GUID";
-      if (includeTableName) {output = @"CiscoMlppDomain." + output;}
+      if (includeTableName) {output = @"Cisco_MLPP_Domain." + output;}
       return output;
     } // FnGUID
     public string FnSwitchGUID(bool includeTableName = false) {
       string output = "SwitchGUID";
-      if (includeTableName) {output = @"CiscoMlppDomain." + output;}
+      if (includeTableName) {output = @"Cisco_MLPP_Domain." + output;}
       return output;
     } // FnSwitchGUID
     /// <summary>
-    /// FnMLPPDomain(true) returns "CiscoMlppDomain.MLPP_Domain"; use the qualified form wherever
+    /// FnMLPPDomain(true) returns "Cisco_MLPP_Domain.MLPP_Domain"; use the qualified form wherever
     /// joined tables share column names.
     /// </summary>
     public string FnMLPPDomain(bool includeTableName = false) {
       string output = "MLPP_Domain";
-      if (includeTableName) {output = @"CiscoMlppDomain." + output;}
+      if (includeTableName) {output = @"Cisco_MLPP_Domain." + output;}
       return output;
     } // FnMLPPDomain
   } // SchemaName
@@ -58,7 +58,7 @@ namespace Unique.DTO.Table.CiscoMlppDomain {
   /// because the fields are Guids and strings.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoMlppDomain")] [TableName("CiscoMlppDomain")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("Cisco_MLPP_Domain")] [TableName("Cisco_MLPP_Domain")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
     [Unique.Utilities.DTO.Reflection.PrimaryKey]

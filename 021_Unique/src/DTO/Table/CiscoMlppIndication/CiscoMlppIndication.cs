@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.CiscoMlppIndication {
   /// </summary>
   public class SchemaDef {
     // Table/View/Function name
-    public const string TableOrViewName = "CiscoMlppIndication";
+    public const string TableOrViewName = "Cisco_MLPP_Indication";
 
     // Fields in the Database
     public const string FdGUID = "GUID";
@@ -30,25 +30,25 @@ namespace Unique.DTO.Table.CiscoMlppIndication {
   /// </summary>
   public class SchemaName {
     public string TableOrViewName() {
-      return @"CiscoMlppIndication";
+      return @"Cisco_MLPP_Indication";
     } // TableOrViewName
     public string FnGUID(bool includeTableName = false) {
       string output = "GUID";
-      if (includeTableName) {output = @"CiscoMlppIndication." + output;}
+      if (includeTableName) {output = @"Cisco_MLPP_Indication." + output;}
       return output;
     } // FnGUID
     public string FnSwitchGUID(bool includeTableName = false) {
       string output = "SwitchGUID";
-      if (includeTableName) {output = @"CiscoMlppIndication." + output;}
+      if (includeTableName) {output = @"Cisco_MLPP_Indication." + output;}
       return output;
     } // FnSwitchGUID
     /// <summary>
-    /// With true, this gives "CiscoMlppIndication.MLPP_Indication"; qualifying the name avoids
+    /// With true, this gives "Cisco_MLPP_Indication.MLPP_Indication"; qualifying the name avoids
     /// ambiguity in a join.
     /// </summary>
     public string FnMLPPIndication(bool includeTableName = false) {
       string output = "MLPP_Indication";
-      if (includeTableName) {output = @"CiscoMlppIndication." + output;}
+      if (includeTableName) {output = @"Cisco_MLPP_Indication." + output;}
       return output;
     } // FnMLPPIndication
   } // SchemaName
@@ -58,7 +58,7 @@ namespace Unique.DTO.Table.CiscoMlppIndication {
   /// since every field is a Guid or string.
   /// </summary>
   [Serializable]
-  [TableOrViewAttribute("CiscoMlppIndication")] [TableName("CiscoMlppIndication")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
+  [TableOrViewAttribute("Cisco_MLPP_Indication")] [TableName("Cisco_MLPP_Indication")] [Unique.Lib.NPoco.PrimaryKey("GUID")] [ExplicitColumns]
   public class DTOBasic : IDTOBase,GUIDField {
     // Primary Key:
     [Unique.Utilities.DTO.Reflection.PrimaryKey]

@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.ClassOfRestrictionName
     //
     #region DTOBasic definition
 
-    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("ClassOfRestrictionName")]
-    [TableName("ClassOfRestrictionName")]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("Class_Of_Restriction_Name")]
+    [TableName("Class_Of_Restriction_Name")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     [Serializable]

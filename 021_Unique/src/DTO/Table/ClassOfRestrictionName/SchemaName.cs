@@ -5,23 +5,23 @@ namespace Unique.DTO.Table.ClassOfRestrictionName
 
     public class SchemaName
     {
-        public string TableOrViewName() {return "ClassOfRestrictionName";}
+        public string TableOrViewName() {return "Class_Of_Restriction_Name";}
         public string FnGUID (bool includeTableName = false)
         {
             string columnName = "GUID";
             if (includeTableName == true)
-                columnName = "ClassOfRestrictionName." + columnName;
+                columnName = "Class_Of_Restriction_Name." + columnName;
             return columnName;
         }
         /// <summary>
-        /// FnClassOfRestrictionName(true) gives "ClassOfRestrictionName.Class_Of_Restriction_Name".
+        /// FnClassOfRestrictionName(true) gives "Class_Of_Restriction_Name.Class_Of_Restriction_Name".
         /// Keep the string equal to the DTOBasic column attributes.
         /// </summary>
         public string FnClassOfRestrictionName (bool includeTableName = false)
         {
             string columnName = "Class_Of_Restriction_Name";
             if (includeTableName == true)
-                columnName = "ClassOfRestrictionName." + columnName;
+                columnName = "Class_Of_Restriction_Name." + columnName;
             return columnName;
         }
     }

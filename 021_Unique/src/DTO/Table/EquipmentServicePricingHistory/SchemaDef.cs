@@ -7,7 +7,7 @@ namespace Unique.DTO.Table.EquipmentServicePricingHistory
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "EquipmentServicePricingHistory";
+        public const string TableOrViewName = "Equipment_Service_Pricing_History";
 
         public const string FdGUID = "GUID";
         public const string FdBillableCostGUID = "BillableCostGUID";

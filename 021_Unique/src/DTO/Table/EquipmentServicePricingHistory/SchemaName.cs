@@ -16,7 +16,7 @@ namespace Unique.DTO.Table.EquipmentServicePricingHistory
         }
 
         /// <summary>
-        /// FnGUID(true) gives "EquipmentServicePricingHistory.GUID". Without the prefix, GUID is
+        /// FnGUID(true) gives "Equipment_Service_Pricing_History.GUID". Without the prefix, GUID is
         /// ambiguous in a join with any of the other tables here.
         /// </summary>
         public string FnGUID(bool includeTableName = false)
@@ -85,7 +85,7 @@ namespace Unique.DTO.Table.EquipmentServicePricingHistory
 
         /// <summary>
         /// FnEquipmentServiceContractID(true) gives
-        /// "EquipmentServicePricingHistory.Equipment_Service_Contract_ID".
+        /// "Equipment_Service_Pricing_History.Equipment_Service_Contract_ID".
         /// </summary>
         public string FnEquipmentServiceContractID(bool includeTableName = false)
         {

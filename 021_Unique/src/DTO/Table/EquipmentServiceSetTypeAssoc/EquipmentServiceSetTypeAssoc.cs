@@ -9,7 +9,7 @@ namespace Unique.DTO.Table.EquipmentServiceSetTypeAssoc
 	public class SchemaDef
 	{
 
-public const string TableOrViewName = "EquipmentServiceSetTypeAssoc";
+public const string TableOrViewName = "Equipment_Service_Set_Type_Assoc";
 public const string FdSetTypeGUID = "SetTypeGUID";
 public const string FdBillableCostGUID = "BillableCostGUID";
 		public SchemaDef()
@@ -22,14 +22,14 @@ public const string FdBillableCostGUID = "BillableCostGUID";
 
 public string TableOrViewName()
 {
-    return "EquipmentServiceSetTypeAssoc";
+    return "Equipment_Service_Set_Type_Assoc";
 }
 public string FnSetTypeGUID(bool includeTableName = false)
 {
     string fieldName = "SetTypeGUID";
     if(includeTableName)
     {
-        fieldName = "EquipmentServiceSetTypeAssoc." + fieldName;
+        fieldName = "Equipment_Service_Set_Type_Assoc." + fieldName;
     }
     return fieldName;
 }
@@ -38,7 +38,7 @@ public string FnBillableCostGUID(bool includeTableName = false)
     string fieldName = "BillableCostGUID";
     if(includeTableName)
     {
-        fieldName = "EquipmentServiceSetTypeAssoc." + fieldName;
+        fieldName = "Equipment_Service_Set_Type_Assoc." + fieldName;
     }
     return fieldName;
 }
@@ -50,8 +50,8 @@ public string FnBillableCostGUID(bool includeTableName = false)
 	/// GUIDField.
 	/// </summary>
 	[Serializable]
-	[TableOrView("EquipmentServiceSetTypeAssoc")]
-	[NPoco.TableName("EquipmentServiceSetTypeAssoc")]
+	[TableOrView("Equipment_Service_Set_Type_Assoc")]
+	[NPoco.TableName("Equipment_Service_Set_Type_Assoc")]
 	[NPoco.PrimaryKey("BillableCostGUID,SetTypeGUID")]
 	// If true, only [Column] tagged properties will be included in SQL 
 	// otherwise, all public/gettable properties of the POCO are included.

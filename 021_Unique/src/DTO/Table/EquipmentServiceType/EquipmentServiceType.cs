@@ -16,7 +16,7 @@ namespace Unique.DTO.Table.EquipmentServiceType
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "EquipmentServiceType";
+		public const string TableOrViewName = "Equipment_Service_Type";
 		
 		public const string FdGUID = "GUID";
 		public const string FdEquipmentOrServiceType = "Equipment_Or_Service_Type";
@@ -38,86 +38,86 @@ namespace Unique.DTO.Table.EquipmentServiceType
 	public class SchemaName 
 	
 	{
-		public string TableOrViewName() {return "EquipmentServiceType";}
+		public string TableOrViewName() {return "Equipment_Service_Type";}
 		/// <summary>
 		/// Returns the bare column name, or with includeTableName the qualified name. For example,
-		/// FnGUID(true) gives "EquipmentServiceType.GUID", unquoted.
+		/// FnGUID(true) gives "Equipment_Service_Type.GUID", unquoted.
 		/// </summary>
 		public string FnGUID(bool includeTableName = false)
 		{
 			var name = "GUID";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnEquipmentOrServiceType(bool includeTableName = false)
 		{
 			var name = "Equipment_Or_Service_Type";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnIsServiceType(bool includeTableName = false)
 		{
 			var name = "Is_Service_Type";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnInventoryPolicy(bool includeTableName = false)
 		{
 			var name = "Inventory_Policy";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnAllowCostAdjustment(bool includeTableName = false)
 		{
 			var name = "Allow_Cost_Adjustment";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnReturnPolicy(bool includeTableName = false)
 		{
 			var name = "Return_Policy";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnDefaultZeroCostBillingPolicy(bool includeTableName = false)
 		{
 			var name = "Default_Zero_Cost_Billing_Policy";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnDefaultVendorImportChargeBillingPolicy(bool includeTableName = false)
 		{
 			var name = "Default_Vendor_Import_Charge_Billing_Policy";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnDefaultSystemChargeBillingPolicy(bool includeTableName = false)
 		{
 			var name = "Default_System_Charge_Billing_Policy";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnDefaultTypeOfServiceGUID(bool includeTableName = false)
 		{
 			var name = "DefaultTypeOfServiceGUID";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 		public string FnDefaultReportCategoryGUID(bool includeTableName = false)
 		{
 			var name = "DefaultReportCategoryGUID";
 			if(includeTableName)
-				name = "EquipmentServiceType." + name;
+				name = "Equipment_Service_Type." + name;
 			return name;
 		}
 	}
@@ -141,8 +141,8 @@ namespace Unique.DTO.Table.EquipmentServiceType
 	#endregion
 	
 	[Serializable]
-	[TableOrView("EquipmentServiceType")]
-	[TableName("EquipmentServiceType")]
+	[TableOrView("Equipment_Service_Type")]
+	[TableName("Equipment_Service_Type")]
 	[Unique.Lib.NPoco.PrimaryKey("GUID"), ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField
 	{ 

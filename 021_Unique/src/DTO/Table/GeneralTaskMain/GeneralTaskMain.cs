@@ -13,8 +13,8 @@ namespace Unique.DTO.Table.GeneralTaskMain
     /// so a property added without it is ignored by the mapper.
     /// </summary>
     [Serializable]
-    [TableOrViewAttribute("GeneralTaskMain")]
-    [TableName("GeneralTaskMain")]
+    [TableOrViewAttribute("General_Task_Main")]
+    [TableName("General_Task_Main")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic :IDTODeleteDTO,IDTOBase,GUIDField
@@ -146,7 +146,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
         /// These constants are compiled into every assembly that reads them, so a changed value
         /// reaches callers only after they are rebuilt.
         /// </summary>
-        public const string TableOrViewName = "GeneralTaskMain";
+        public const string TableOrViewName = "General_Task_Main";
         public const string FdGUID = "GUID";
         public const string FdTaskName = "Task_Name";
         public const string FdSiteGUID = "SiteGUID";
@@ -182,18 +182,18 @@ namespace Unique.DTO.Table.GeneralTaskMain
         /// </summary>
         public string TableOrViewName()
         {
-            return 	"GeneralTaskMain";
+            return 	"General_Task_Main";
         }
         /// <summary>
         /// The table prefix is added as plain text with no quoting, so "GUID" becomes
-        /// "GeneralTaskMain.GUID".
+        /// "General_Task_Main.GUID".
         /// </summary>
         public string FnGUID(bool includeTableName = false)
         {
             string name = "GUID";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -202,7 +202,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Task_Name";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -211,7 +211,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "SiteGUID";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -220,7 +220,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Task_Subject";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -229,7 +229,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Priority_Number";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -238,7 +238,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Open_Date";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -247,7 +247,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Due_Date";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -256,7 +256,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Close_Date";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -265,7 +265,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "TaskTypeGUID";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -274,7 +274,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "TaskStatusGUID";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -283,7 +283,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Estimated_Hours_To_Complete";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -292,18 +292,18 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Estimated_Days_To_Complete";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
         public string FnOrganizationGUID(bool includeTableName = false)
         {
             // OrganizationGUID also exists in Hardware, so joins of the two tables need
-            // includeTableName true: "GeneralTaskMain.OrganizationGUID".
+            // includeTableName true: "General_Task_Main.OrganizationGUID".
             string name = "OrganizationGUID";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -312,7 +312,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "SubscriberGUID";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -321,7 +321,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "General_Task_Misc_1";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -330,7 +330,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "General_Task_Misc_2";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -339,7 +339,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "General_Task_Misc_3";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -348,7 +348,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "General_Task_Misc_4";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -357,7 +357,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "General_Task_Misc_5";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -366,7 +366,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Task_Description";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -375,7 +375,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Vendor_Award_Date";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }
@@ -384,7 +384,7 @@ namespace Unique.DTO.Table.GeneralTaskMain
             string name = "Delivery_Date";
             if (includeTableName)
             {
-                name = "GeneralTaskMain." + name;
+                name = "General_Task_Main." + name;
             }
             return name;
         }

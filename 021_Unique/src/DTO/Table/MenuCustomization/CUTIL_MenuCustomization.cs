@@ -14,7 +14,7 @@ namespace Unique.DTO.Table.MenuCustomization
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "MenuCustomization";
+        public const string TableOrViewName = "System_Menu_Customization";
         public const string FdGUID = "GUID";
         public const string FdMenuKey = "MenuKey";
         public const string FdCustomMenuName = "Custom_Menu_Name";
@@ -26,49 +26,49 @@ namespace Unique.DTO.Table.MenuCustomization
     /// <summary>
     /// Instance form of the column names, passed as the type argument to InstanceTableQuery. With
     /// includeTableName true the table name is prefixed, e.g. FnMenuKey(true) returns
-    /// "MenuCustomization.MenuKey", which keeps a column such as GUID unambiguous when tables are
+    /// "System_Menu_Customization.MenuKey", which keeps a column such as GUID unambiguous when tables are
     /// joined.
     /// </summary>
     public class SchemaName
     {
         public string TableOrViewName()
         {
-            return "MenuCustomization";
+            return "System_Menu_Customization";
         }
         public string FnGUID(bool includeTableName = false)
         {
             string strResult = "GUID";
-            if (includeTableName) { strResult = "MenuCustomization." + strResult; }
+            if (includeTableName) { strResult = "System_Menu_Customization." + strResult; }
             return strResult;
         }
         public string FnMenuKey(bool includeTableName = false)
         {
             string strResult = "MenuKey";
-            if (includeTableName) { strResult = "MenuCustomization." + strResult; }
+            if (includeTableName) { strResult = "System_Menu_Customization." + strResult; }
             return strResult;
         }
         public string FnCustomMenuName(bool includeTableName = false)
         {
             string strResult = "Custom_Menu_Name";
-            if (includeTableName) { strResult = "MenuCustomization." + strResult; }
+            if (includeTableName) { strResult = "System_Menu_Customization." + strResult; }
             return strResult;
         }
         public string FnCustomMenuHelp(bool includeTableName = false)
         {
             string strResult = "Custom_Menu_Help";
-            if (includeTableName) { strResult = "MenuCustomization." + strResult; }
+            if (includeTableName) { strResult = "System_Menu_Customization." + strResult; }
             return strResult;
         }
         public string FnVisible(bool includeTableName = false)
         {
             string strResult = "Visible";
-            if (includeTableName) { strResult = "MenuCustomization." + strResult; }
+            if (includeTableName) { strResult = "System_Menu_Customization." + strResult; }
             return strResult;
         }
         public string FnDefaultValue(bool includeTableName = false)
         {
             string strResult = "DefaultValue";
-            if (includeTableName) { strResult = "MenuCustomization." + strResult; }
+            if (includeTableName) { strResult = "System_Menu_Customization." + strResult; }
             return strResult;
         }
     }
@@ -78,8 +78,8 @@ namespace Unique.DTO.Table.MenuCustomization
     ///  db framework to identify which attributes are not part of class for reporting purpose.
     /// </summary>
     [Serializable]
-    [TableOrView("MenuCustomization")]
-    [TableName("MenuCustomization")]
+    [TableOrView("System_Menu_Customization")]
+    [TableName("System_Menu_Customization")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField

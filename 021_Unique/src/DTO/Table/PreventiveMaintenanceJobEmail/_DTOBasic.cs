@@ -20,7 +20,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobEmail
         /// Both attribute sets on DTOBasic and every SchemaName method read these strings. Changing
         /// a column name here changes all three mappings at once.
         /// </summary>
-        public const string TableOrViewName = "PreventiveMaintenanceJobEmail";
+        public const string TableOrViewName = "tblPreventiveMaintenanceJobEmail";
 
         public const string FdGUID = "GUID";
         /// <summary>
@@ -58,7 +58,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobEmail
         }
         /// <summary>
         /// With includeTableName true, the table name and a dot are put in front, e.g.
-        /// "PreventiveMaintenanceJobEmail.GUID". No brackets or quoting are added.
+        /// "tblPreventiveMaintenanceJobEmail.GUID". No brackets or quoting are added.
         /// </summary>
         public string FnGUID(bool includeTableName = false)
         {

@@ -8,9 +8,9 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobProcessMain
 {
 
     // Table:PreventiveMaintenanceJobProcessMain
-    [Unique.Lib.NPoco.TableName("PreventiveMaintenanceJobProcessMain")]
+    [Unique.Lib.NPoco.TableName("tblPreventiveMaintenanceJobProcessMain")]
     [Unique.Lib.NPoco.PrimaryKey("GUID" )]  //There should be a field with the same attribute of ColumnAttribute
-    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("PreventiveMaintenanceJobProcessMain")]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("tblPreventiveMaintenanceJobProcessMain")]
     [ Unique.Lib.NPoco.ExplicitColumns ]
     [Serializable]
     public class DTOBasic:IProcessMain, Unique.CoreBase.DTO.IDTOBase 

@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobProcessMain
 public class SchemaDef
 {
 
-        public const string TableOrViewName = "PreventiveMaintenanceJobProcessMain"; 
+        public const string TableOrViewName = "tblPreventiveMaintenanceJobProcessMain"; 
          //Field Name Definition
         public const string FdGUID = "GUID"; 
         public const string FdPreventiveMaintenanceJobMainGUID = "PreventiveMaintenanceJobMainGUID"; 

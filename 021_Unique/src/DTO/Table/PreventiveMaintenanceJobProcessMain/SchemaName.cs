@@ -16,7 +16,7 @@ public class SchemaName
         {
             // The Fn methods carry their own copy of this table name as a prefix, so both must
             // change together.
-            return "PreventiveMaintenanceJobProcessMain";   //Just the name of the table,excluding the scheman name.
+            return "tblPreventiveMaintenanceJobProcessMain";   //Just the name of the table,excluding the scheman name.
         }
 
         //Field Name Def
@@ -24,18 +24,18 @@ public class SchemaName
         {
              string fieldName="GUID";
              if (includeTableName) {
-                 fieldName = "PreventiveMaintenanceJobProcessMain." + fieldName;
+                 fieldName = "tblPreventiveMaintenanceJobProcessMain." + fieldName;
              }
             return fieldName;
         }
         public string FnPreventiveMaintenanceJobMainGUID(bool includeTableName=false)
         {
              // Example: with includeTableName true this gives
-             // "PreventiveMaintenanceJobProcessMain.PreventiveMaintenanceJobMainGUID", which is
+             // "tblPreventiveMaintenanceJobProcessMain.PreventiveMaintenanceJobMainGUID", which is
              // needed when a joined table has the same column.
              string fieldName="PreventiveMaintenanceJobMainGUID";
              if (includeTableName) {
-                 fieldName = "PreventiveMaintenanceJobProcessMain." + fieldName;
+                 fieldName = "tblPreventiveMaintenanceJobProcessMain." + fieldName;
              }
             return fieldName;
         }
@@ -43,7 +43,7 @@ public class SchemaName
         {
              string fieldName="PreventiveMaintenanceJobScheduleGUID";
              if (includeTableName) {
-                 fieldName = "PreventiveMaintenanceJobProcessMain." + fieldName;
+                 fieldName = "tblPreventiveMaintenanceJobProcessMain." + fieldName;
              }
             return fieldName;
         }
@@ -51,7 +51,7 @@ public class SchemaName
         {
              string fieldName="Preventive_Maintenance_Job_Start_Date";
              if (includeTableName) {
-                 fieldName = "PreventiveMaintenanceJobProcessMain." + fieldName;
+                 fieldName = "tblPreventiveMaintenanceJobProcessMain." + fieldName;
              }
             return fieldName;
         }
@@ -59,7 +59,7 @@ public class SchemaName
         {
              string fieldName="Preventive_Maintenance_Job_Status";
              if (includeTableName) {
-                 fieldName = "PreventiveMaintenanceJobProcessMain." + fieldName;
+                 fieldName = "tblPreventiveMaintenanceJobProcessMain." + fieldName;
              }
             return fieldName;
         }

@@ -8,9 +8,9 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
 {
 
     // Table:PreventiveMaintenanceJobSchedule
-    [Unique.Lib.NPoco.TableName("PreventiveMaintenanceJobSchedule")]
+    [Unique.Lib.NPoco.TableName("tblPreventiveMaintenanceJobSchedule")]
     [Unique.Lib.NPoco.PrimaryKey("GUID" )]  //There should be a field with the same attribute of ColumnAttribute
-    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("PreventiveMaintenanceJobSchedule")]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("tblPreventiveMaintenanceJobSchedule")]
     [ Unique.Lib.NPoco.ExplicitColumns ]
     [Serializable]
     public class DTOBasic:ISchedule 

@@ -20,12 +20,12 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
   {
     public string TableOrViewName()
     {
-      return "PreventiveMaintenanceJobSchedule";
+      return "tblPreventiveMaintenanceJobSchedule";
     }
 
     /// <summary>
     /// With includeTableName set, the table name and a dot are prefixed, e.g.
-    /// "PreventiveMaintenanceJobSchedule.GUID", which keeps a column unambiguous when several
+    /// "tblPreventiveMaintenanceJobSchedule.GUID", which keeps a column unambiguous when several
     /// tables are joined. No quoting or brackets are added.
     /// </summary>
     public string FnGUID(bool includeTableName = false)
@@ -34,7 +34,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -46,7 +46,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -58,7 +58,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -70,7 +70,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -82,7 +82,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -94,7 +94,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -106,7 +106,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -118,7 +118,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -130,7 +130,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;
@@ -142,7 +142,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
       
       if (includeTableName)
       {
-        key = "PreventiveMaintenanceJobSchedule" + "." + key;
+        key = "tblPreventiveMaintenanceJobSchedule" + "." + key;
       }
 
       return key;

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobSchedule
 public class SchemaDef
 {
 
-        public const string TableOrViewName = "PreventiveMaintenanceJobSchedule"; 
+        public const string TableOrViewName = "tblPreventiveMaintenanceJobSchedule"; 
          //Field Name Definition
         public const string FdGUID = "GUID"; 
         public const string FdPreventiveMaintenanceJobMainGUID = "PreventiveMaintenanceJobMainGUID"; 

@@ -17,7 +17,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobType
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "PreventiveMaintenanceJobType";
+		public const string TableOrViewName = "PM_Job_Type";
 
 		public const string FdGUID = "GUID";
 		public const string FdPreventiveMaintenanceJobType = "Preventive_Maintenance_Job_Type";
@@ -32,12 +32,12 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobType
 	{
 		public string TableOrViewName()
 		{
-			return "PreventiveMaintenanceJobType";
+			return "PM_Job_Type";
 		}
 
 		/// <summary>
 		/// With includeTableName, the table name and a dot are prefixed without quoting.
-		/// FnGUID(true) gives "PreventiveMaintenanceJobType.GUID".
+		/// FnGUID(true) gives "PM_Job_Type.GUID".
 		/// </summary>
 		public string FnGUID(bool includeTableName = false)
 		{
@@ -45,7 +45,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobType
 
 			if (includeTableName)
 			{
-				name = "PreventiveMaintenanceJobType" + "." + name;
+				name = "PM_Job_Type" + "." + name;
 			}
 
 			return name; 
@@ -57,7 +57,7 @@ namespace Unique.DTO.Table.PreventiveMaintenanceJobType
 
 			if (includeTableName)
 			{
-				name = "PreventiveMaintenanceJobType" + "." + name;
+				name = "PM_Job_Type" + "." + name;
 			}
 
 			return name; 

@@ -24,7 +24,7 @@ namespace Unique.DTO.Table.ProfileSwitchAssoc
 
         public String TableOrViewName()
         {
-            return "ProfileSwitchAssoc";
+            return "Profile_Switch_Associations";
         }
 
         public String FnGUID(Boolean includeTableName = false)
@@ -53,7 +53,7 @@ namespace Unique.DTO.Table.ProfileSwitchAssoc
 
         /// <summary>
         /// The column name has underscores that the property lacks; FnGrantSMAPermission(true)
-        /// gives "ProfileSwitchAssoc.Grant_SMA_Permission".
+        /// gives "Profile_Switch_Associations.Grant_SMA_Permission".
         /// </summary>
         public String FnGrantSMAPermission(Boolean includeTableName = false)
         {
@@ -66,7 +66,7 @@ namespace Unique.DTO.Table.ProfileSwitchAssoc
 
     public partial class SchemaDef
     {
-        public const String TableOrViewName = "ProfileSwitchAssoc";
+        public const String TableOrViewName = "Profile_Switch_Associations";
         public const String FdGUID = "GUID";
         public const String FdProfileGUID = "ProfileGUID";
         public const String FdSwitchGUID = "SwitchGUID";

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "ProfileSwitchScriptAssoc";
+        public const string TableOrViewName = "Profile_Switch_Script_Association";
         public const string FdGUID = "GUID";
         public const string FdProfileGUID = "ProfileGUID";
         public const string FdSwitchGUID = "SwitchGUID";
@@ -23,11 +23,11 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
     {
         public string TableOrViewName()
         {
-            return "ProfileSwitchScriptAssoc";
+            return "Profile_Switch_Script_Association";
         }
 
         /// <summary>
-        /// With true, returns "ProfileSwitchScriptAssoc.GUID". Use this form when the query joins
+        /// With true, returns "Profile_Switch_Script_Association.GUID". Use this form when the query joins
         /// another table with the same column names.
         /// </summary>
         public string FnGUID(bool includeTableName = false)
@@ -35,7 +35,7 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
             string field = "GUID";
             if (includeTableName)
             {
-                field = "ProfileSwitchScriptAssoc." + field;
+                field = "Profile_Switch_Script_Association." + field;
             }
             return field;
         }
@@ -45,7 +45,7 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
             string field = "ProfileGUID";
             if (includeTableName)
             {
-                field = "ProfileSwitchScriptAssoc." + field;
+                field = "Profile_Switch_Script_Association." + field;
             }
             return field;
         }
@@ -55,7 +55,7 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
             string field = "SwitchGUID";
             if (includeTableName)
             {
-                field = "ProfileSwitchScriptAssoc." + field;
+                field = "Profile_Switch_Script_Association." + field;
             }
             return field;
         }
@@ -65,7 +65,7 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
             string field = "ScriptGUID";
             if (includeTableName)
             {
-                field = "ProfileSwitchScriptAssoc." + field;
+                field = "Profile_Switch_Script_Association." + field;
             }
             return field;
         }
@@ -74,8 +74,8 @@ namespace Unique.DTO.Table.ProfileSwitchScriptAssoc
 
     #region DTO Definition
     [Serializable]
-    [TableOrView("ProfileSwitchScriptAssoc")]
-    [TableName("ProfileSwitchScriptAssoc")]
+    [TableOrView("Profile_Switch_Script_Association")]
+    [TableName("Profile_Switch_Script_Association")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField

@@ -15,7 +15,7 @@ namespace Unique.DTO.Table.StandardSetTemplateCiscoCtiPhone
 	    /// Must stay equal to the text returned by SchemaName.TableOrViewName(), which is what the
 	    /// qualified column names use.
 	    /// </summary>
-	    public const string TableOrViewName = "StandardSetTemplateCiscoCtiPhone";
+	    public const string TableOrViewName = "Standard_Set_Template_Cisco_CTI_Phone";
 	    public const string FdGUID = @"GUID";
 	    public const string FdStandardSetTemplateGUID = @"StandardSetTemplateGUID";
 	    public const string FdDescription = @"Description";
@@ -45,12 +45,12 @@ namespace Unique.DTO.Table.StandardSetTemplateCiscoCtiPhone
 	{
 		    public string TableOrViewName()
         {
-            return "StandardSetTemplateCiscoCtiPhone";
+            return "Standard_Set_Template_Cisco_CTI_Phone";
         }
     
         /// <summary>
         /// For example, FnGUID() returns "GUID" and FnGUID(true) returns
-        /// "StandardSetTemplateCiscoCtiPhone.GUID".
+        /// "Standard_Set_Template_Cisco_CTI_Phone.GUID".
         /// </summary>
         public string FnGUID(bool includeTableName = false)
         {
@@ -77,7 +77,7 @@ namespace Unique.DTO.Table.StandardSetTemplateCiscoCtiPhone
             return output;
         }
         /// <summary>
-        /// FnDevicePool(true) returns "StandardSetTemplateCiscoCtiPhone.Device_Pool", the same
+        /// FnDevicePool(true) returns "Standard_Set_Template_Cisco_CTI_Phone.Device_Pool", the same
         /// column name as in the CiscoPhone table but with a different prefix.
         /// </summary>
         public string FnDevicePool(bool includeTableName = false)

@@ -12,7 +12,7 @@ public class SchemaDef
     /// <summary>
     /// Each constant must equal the string returned by the matching SchemaName method.
     /// </summary>
-    public const String TableOrViewName = "SwitchCardNamesByType";
+    public const String TableOrViewName = "Switch Cards";
     public const String FdGUID = "GUID";
     public const String FdSwitchType = "Switch_Type";
     public const String FdCardType = "Card_Type";
@@ -23,7 +23,7 @@ public class SchemaName
 {
     public String TableOrViewName()
     {
-        return "SwitchCardNamesByType";
+        return "Switch Cards";
     }
 
     public String FnGUID(Boolean includeTableName = false)
@@ -31,14 +31,14 @@ public class SchemaName
         String name = "GUID";
         if (includeTableName)
         {
-            name = "SwitchCardNamesByType." + name;
+            name = "Switch Cards." + name;
         }
 
         return name;
     }
 
     /// <summary>
-    /// FnSwitchType(true) returns "SwitchCardNamesByType.Switch_Type". This tells it apart from
+    /// FnSwitchType(true) returns "Switch Cards.Switch_Type". This tells it apart from
     /// SwitchFeatureDependency's Switch_Type column in a join.
     /// </summary>
     public String FnSwitchType(Boolean includeTableName = false)
@@ -46,7 +46,7 @@ public class SchemaName
         String name = "Switch_Type";
         if (includeTableName)
         {
-            name = "SwitchCardNamesByType." + name;
+            name = "Switch Cards." + name;
         }
 
         return name;
@@ -57,7 +57,7 @@ public class SchemaName
         String name = "Card_Type";
         if (includeTableName)
         {
-            name = "SwitchCardNamesByType." + name;
+            name = "Switch Cards." + name;
         }
 
         return name;
@@ -68,7 +68,7 @@ public class SchemaName
         String name = "Card_Name";
         if (includeTableName)
         {
-            name = "SwitchCardNamesByType." + name;
+            name = "Switch Cards." + name;
         }
 
         return name;

@@ -5,8 +5,8 @@ using Unique.Utilities.DTO.Reflection;
 namespace Unique.DTO.Table.SwitchCardNamesByType
 {
     [System.Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrView("SwitchCardNamesByType")]
-    [TableName("SwitchCardNamesByType")]
+    [Unique.Utilities.DTO.Reflection.TableOrView("Switch Cards")]
+    [TableName("Switch Cards")]
     [Unique.Lib.NPoco.PrimaryKey("Card_Name,Card_Type,Switch_Type")]
     [ExplicitColumns]
     public partial class DTOBasic : IDTOBase, GUIDField

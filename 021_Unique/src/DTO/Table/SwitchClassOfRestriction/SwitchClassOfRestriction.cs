@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.SwitchClassOfRestriction
 /// This file contains the Data Transfer Object (DTO) and Helpers classes for Metadata Table SwitchClassOfRestriction
 /// </summary>
 [Serializable]
-[TableOrView("SwitchClassOfRestriction")]
-[TableName("SwitchClassOfRestriction")]
+[TableOrView("Switch_Class_Of_Restriction")]
+[TableName("Switch_Class_Of_Restriction")]
 [Unique.Lib.NPoco.PrimaryKey("GUID")]
 [ExplicitColumns]
 public class DTOBasic : IDTOBase, GUIDField
@@ -97,7 +97,7 @@ public class Query : CommonTableQuery<DTOBasic>
 /// </summary>
 public class SchemaDef
 {
-    public const String TableOrViewName = "SwitchClassOfRestriction";
+    public const String TableOrViewName = "Switch_Class_Of_Restriction";
     public const String FdGUID = "GUID";
     public const String FdSwitchGUID = "SwitchGUID";
     public const String FdClassOfRestriction = "Class_Of_Restriction";
@@ -109,7 +109,7 @@ public class SchemaName
 {
     public String TableOrViewName()
     {
-        return "SwitchClassOfRestriction";
+        return "Switch_Class_Of_Restriction";
     }
 
     public String FnGUID(Boolean includeTableName = false)
@@ -117,7 +117,7 @@ public class SchemaName
         String name = "GUID";
         if (includeTableName)
         {
-            name = "SwitchClassOfRestriction." + name;
+            name = "Switch_Class_Of_Restriction." + name;
         }
 
         return name;
@@ -128,14 +128,14 @@ public class SchemaName
         String name = "SwitchGUID";
         if (includeTableName)
         {
-            name = "SwitchClassOfRestriction." + name;
+            name = "Switch_Class_Of_Restriction." + name;
         }
 
         return name;
     }
 
     /// <summary>
-    /// Returns "Class_Of_Restriction", or "SwitchClassOfRestriction.Class_Of_Restriction" when
+    /// Returns "Class_Of_Restriction", or "Switch_Class_Of_Restriction.Class_Of_Restriction" when
     /// includeTableName is true.
     /// </summary>
     public String FnClassOfRestriction(Boolean includeTableName = false)
@@ -143,7 +143,7 @@ public class SchemaName
         String name = "Class_Of_Restriction";
         if (includeTableName)
         {
-            name = "SwitchClassOfRestriction." + name;
+            name = "Switch_Class_Of_Restriction." + name;
         }
 
         return name;
@@ -154,7 +154,7 @@ public class SchemaName
         String name = "Description";
         if (includeTableName)
         {
-            name = "SwitchClassOfRestriction." + name;
+            name = "Switch_Class_Of_Restriction." + name;
         }
 
         return name;
@@ -165,7 +165,7 @@ public class SchemaName
         String name = "NameGuid";
         if (includeTableName)
         {
-            name = "SwitchClassOfRestriction." + name;
+            name = "Switch_Class_Of_Restriction." + name;
         }
 
         return name;

@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.SwitchConnectionKeyDefinition
 /// This file contains the Data Transfer Object (DTO) and Helpers classes for Metadata Table SwitchConnectionKeyDefinition
 /// </summary>
 [Serializable]
-[TableOrView("SwitchConnectionKeyDefinition")]
-[TableName("SwitchConnectionKeyDefinition")]
+[TableOrView("Switch Connection Key")]
+[TableName("Switch Connection Key")]
 [Unique.Lib.NPoco.PrimaryKey("Connection_Key")]
 [ExplicitColumns]
 public class DTOBasic : IDTOBase, GUIDField
@@ -83,7 +83,7 @@ public class Query : CommonTableQuery<DTOBasic>
 /// </summary>
 public class SchemaDef
 {
-    public const String TableOrViewName = "SwitchConnectionKeyDefinition";
+    public const String TableOrViewName = "Switch Connection Key";
     public const String FdGUID = "GUID";
     public const String FdConnectionKey = "Connection_Key";
     public const String FdDescription = "Description";
@@ -93,7 +93,7 @@ public class SchemaName
 {
     public String TableOrViewName()
     {
-        return "SwitchConnectionKeyDefinition";
+        return "Switch Connection Key";
     }
 
     public String FnGUID(Boolean includeTableName = false)
@@ -101,7 +101,7 @@ public class SchemaName
         String name = "GUID";
         if (includeTableName)
         {
-            name = "SwitchConnectionKeyDefinition." + name;
+            name = "Switch Connection Key." + name;
         }
 
         return name;
@@ -115,7 +115,7 @@ public class SchemaName
         String name = "Connection_Key";
         if (includeTableName)
         {
-            name = "SwitchConnectionKeyDefinition." + name;
+            name = "Switch Connection Key." + name;
         }
 
         return name;
@@ -126,7 +126,7 @@ public class SchemaName
         String name = "Description";
         if (includeTableName)
         {
-            name = "SwitchConnectionKeyDefinition." + name;
+            name = "Switch Connection Key." + name;
         }
 
         return name;

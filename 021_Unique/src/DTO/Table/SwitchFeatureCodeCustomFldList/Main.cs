@@ -10,8 +10,8 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
     /// Represents a row of data within this table
     /// </summary>
     [Serializable]
-    [TableOrView("SwitchFeatureCodeCustomFldList")]
-    [Unique.Lib.NPoco.TableName("SwitchFeatureCodeCustomFldList")]
+    [TableOrView("SwitchFeatureCodeCustomFieldList")]
+    [Unique.Lib.NPoco.TableName("SwitchFeatureCodeCustomFieldList")]
     [Unique.Lib.NPoco.PrimaryKey("CodeFieldGUID,Value")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
@@ -101,7 +101,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         /// <summary>
         /// Name of the table
         /// </summary>
-        public const string TableOrViewName = "SwitchFeatureCodeCustomFldList";
+        public const string TableOrViewName = "SwitchFeatureCodeCustomFieldList";
         /// <summary>
         /// Column name of CodeFieldGUID
         /// </summary>
@@ -136,7 +136,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
         /// <returns></returns>
         public string TableOrViewName()
         {
-            return "SwitchFeatureCodeCustomFldList";
+            return "SwitchFeatureCodeCustomFieldList";
         }
 
         /// <summary>
@@ -149,10 +149,10 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
             string result = "CodeFieldGUID";
             if (includeTableName)
             {
-                // FnCodeFieldGUID(true) gives "SwitchFeatureCodeCustomFldList.CodeFieldGUID".
+                // FnCodeFieldGUID(true) gives "SwitchFeatureCodeCustomFieldList.CodeFieldGUID".
                 // CodeFieldGUID and Value together form the key, so picking out one row needs both
                 // columns.
-                result = "SwitchFeatureCodeCustomFldList." + result;
+                result = "SwitchFeatureCodeCustomFieldList." + result;
             }
             return result;
         }
@@ -167,7 +167,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
             string result = "Value";
             if (includeTableName)
             {
-                result = "SwitchFeatureCodeCustomFldList." + result;
+                result = "SwitchFeatureCodeCustomFieldList." + result;
             }
             return result;
         }
@@ -184,7 +184,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
             string result = "Display_Value";
             if (includeTableName)
             {
-                result = "SwitchFeatureCodeCustomFldList." + result;
+                result = "SwitchFeatureCodeCustomFieldList." + result;
             }
             return result;
         }
@@ -199,7 +199,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
             string result = "Preferred_Sort_Order";
             if (includeTableName)
             {
-                result = "SwitchFeatureCodeCustomFldList." + result;
+                result = "SwitchFeatureCodeCustomFieldList." + result;
             }
             return result;
         }
@@ -214,7 +214,7 @@ namespace Unique.DTO.Table.SwitchFeatureCodeCustomFldList
             string result = "Help";
             if (includeTableName)
             {
-                result = "SwitchFeatureCodeCustomFldList." + result;
+                result = "SwitchFeatureCodeCustomFieldList." + result;
             }
             return result;
         }

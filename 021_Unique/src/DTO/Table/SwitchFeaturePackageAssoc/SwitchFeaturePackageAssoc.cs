@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.SwitchFeaturePackageAssoc
 /// This file contains the Data Transfer Object (DTO) and Helpers classes for Metadata Table SwitchFeaturePackageAssoc
 /// </summary>
 [Serializable]
-[TableOrView("SwitchFeaturePackageAssoc")]
-[TableName("SwitchFeaturePackageAssoc")]
+[TableOrView("SwitchFeaturePackageAssociation")]
+[TableName("SwitchFeaturePackageAssociation")]
 [Unique.Lib.NPoco.PrimaryKey("Code_GUID,Package_GUID,Software_Load_GUID")]
 [ExplicitColumns]
 public class DTOBasic : IDTOBase
@@ -83,7 +83,7 @@ public class Query : CommonTableQuery<DTOBasic>
 /// </summary>
 public class SchemaDef
 {
-    public const String TableOrViewName = "SwitchFeaturePackageAssoc";
+    public const String TableOrViewName = "SwitchFeaturePackageAssociation";
     public const String FdPackageGUID = "Package_GUID";
     public const String FdSoftwareLoadGUID = "Software_Load_GUID";
     public const String FdCodeGUID = "Code_GUID";
@@ -93,7 +93,7 @@ public class SchemaName
 {
     public String TableOrViewName()
     {
-        return "SwitchFeaturePackageAssoc";
+        return "SwitchFeaturePackageAssociation";
     }
 
     public String FnPackageGUID(Boolean includeTableName = false)
@@ -101,7 +101,7 @@ public class SchemaName
         String name = "Package_GUID";
         if (includeTableName)
         {
-            name = "SwitchFeaturePackageAssoc." + name;
+            name = "SwitchFeaturePackageAssociation." + name;
         }
 
         return name;
@@ -112,7 +112,7 @@ public class SchemaName
         String name = "Software_Load_GUID";
         if (includeTableName)
         {
-            name = "SwitchFeaturePackageAssoc." + name;
+            name = "SwitchFeaturePackageAssociation." + name;
         }
 
         return name;
@@ -120,14 +120,14 @@ public class SchemaName
 
     /// <summary>
     /// SwitchFeatureSoftwareAssoc also has a Code_GUID column. Pass true in joins with it to get
-    /// "SwitchFeaturePackageAssoc.Code_GUID".
+    /// "SwitchFeaturePackageAssociation.Code_GUID".
     /// </summary>
     public String FnCodeGUID(Boolean includeTableName = false)
     {
         String name = "Code_GUID";
         if (includeTableName)
         {
-            name = "SwitchFeaturePackageAssoc." + name;
+            name = "SwitchFeaturePackageAssociation." + name;
         }
 
         return name;

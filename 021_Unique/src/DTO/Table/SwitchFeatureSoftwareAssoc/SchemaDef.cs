@@ -3,7 +3,7 @@ namespace Unique.DTO.Table.SwitchFeatureSoftwareAssoc
 // This class was auto-generated
 public partial class SchemaDef
 {
-    public const string TableOrViewName = "SwitchFeatureSoftwareAssoc";
+    public const string TableOrViewName = "SwitchFeatureSoftwareAssociation";
     
     /// <summary>
     /// Only two columns, both with underscored database names.

@@ -6,11 +6,11 @@ public partial class SchemaName
 {
     public string TableOrViewName()
     {
-        return "SwitchFeatureSoftwareAssoc";
+        return "SwitchFeatureSoftwareAssociation";
     }
 
     /// <summary>
-    /// Gives "Software_Load_GUID", or "SwitchFeatureSoftwareAssoc.Software_Load_GUID" when
+    /// Gives "Software_Load_GUID", or "SwitchFeatureSoftwareAssociation.Software_Load_GUID" when
     /// qualified. This must stay equal to SchemaDef.FdSoftwareLoadGUID.
     /// </summary>
     public string FnSoftwareLoadGUID(bool includeTableName = false)
@@ -18,7 +18,7 @@ public partial class SchemaName
         string resultName = "Software_Load_GUID";
         if (includeTableName)
         {
-            resultName = "SwitchFeatureSoftwareAssoc." + resultName;
+            resultName = "SwitchFeatureSoftwareAssociation." + resultName;
         }
         return resultName;
     }
@@ -28,7 +28,7 @@ public partial class SchemaName
         string resultName = "Code_GUID";
         if (includeTableName)
         {
-            resultName = "SwitchFeatureSoftwareAssoc." + resultName;
+            resultName = "SwitchFeatureSoftwareAssociation." + resultName;
         }
         return resultName;
     }

@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.SwitchFeatureSoftwareAssoc
 /// This file contains the Data Transfer Object (DTO) and Helpers classes for Metadata Table SwitchFeatureSoftwareAssoc
 /// </summary>
 [Serializable]
-[TableOrView("SwitchFeatureSoftwareAssoc")]
-[TableName("SwitchFeatureSoftwareAssoc")]
+[TableOrView("SwitchFeatureSoftwareAssociation")]
+[TableName("SwitchFeatureSoftwareAssociation")]
 [Unique.Lib.NPoco.PrimaryKey("Code_GUID,Software_Load_GUID")]
 [ExplicitColumns]
 public class DTOBasic : IDTOBase

@@ -9,7 +9,7 @@ namespace Unique.DTO.Table.SwitchHiPathCOSFeature
 {
 // This class was auto-generated
 [System.Serializable]
-[TableOrView("SwitchHiPathCOSFeature")]
+[TableOrView("Switch HiPath COS Feature")]
 //==========================================================================
 //Add your attributes to this part of the class...
 [TableName(SchemaDef.TableOrViewName)]

@@ -3,7 +3,7 @@ namespace Unique.DTO.Table.SwitchHiPathCOSFeature
 // This class was auto-generated
 public partial class SchemaDef
 {
-    public const string TableOrViewName = "SwitchHiPathCOSFeature";
+    public const string TableOrViewName = "Switch HiPath COS Feature";
     
     public const string FdGUID = "GUID";
     public const string FdCOSFeatureName = "COS_Feature_Name";

@@ -10,7 +10,7 @@ public partial class SchemaName
     /// </summary>
     public string TableOrViewName()
     {
-        return "SwitchHiPathCOSFeature";
+        return "Switch HiPath COS Feature";
     }
 
     public string FnGUID(bool includeTableName = false)
@@ -18,7 +18,7 @@ public partial class SchemaName
         string resultName = "GUID";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }
@@ -28,13 +28,13 @@ public partial class SchemaName
         string resultName = "COS_Feature_Name";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }
 
     /// <summary>
-    /// For example, FnAddFeatureCode(true) returns "SwitchHiPathCOSFeature.Add_Feature_Code". The
+    /// For example, FnAddFeatureCode(true) returns "Switch HiPath COS Feature.Add_Feature_Code". The
     /// unqualified form is the bare database column name.
     /// </summary>
     public string FnAddFeatureCode(bool includeTableName = false)
@@ -42,7 +42,7 @@ public partial class SchemaName
         string resultName = "Add_Feature_Code";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }
@@ -52,7 +52,7 @@ public partial class SchemaName
         string resultName = "Delete_Feature_Code";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }
@@ -62,7 +62,7 @@ public partial class SchemaName
         string resultName = "Voice";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }
@@ -72,7 +72,7 @@ public partial class SchemaName
         string resultName = "Fax";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }
@@ -82,7 +82,7 @@ public partial class SchemaName
         string resultName = "Data";
         if (includeTableName)
         {
-            resultName = "SwitchHiPathCOSFeature." + resultName;
+            resultName = "Switch HiPath COS Feature." + resultName;
         }
         return resultName;
     }

@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "SwitchLineClassCode";
+		public const string TableOrViewName = "Switch_Line_Class_Code";
 		public const string FdGUID = "GUID";
 		public const string FdSwitchGUID = "SwitchGUID";
 		public const string FdLineClassCode = "Line_Class_Code";
@@ -30,18 +30,18 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 	{
 		public string TableOrViewName()
 		{
-			return "SwitchLineClassCode";
+			return "Switch_Line_Class_Code";
 		}
 		/// <summary>
 		/// Prefixes the table name when asked. For example, FnLineClassCode(true) gives
-		/// "SwitchLineClassCode.Line_Class_Code", with no quoting.
+		/// "Switch_Line_Class_Code.Line_Class_Code", with no quoting.
 		/// </summary>
 		public string FnGUID(bool includeTableName=false)
 		{
 			string ret = "GUID";
 			if (includeTableName)
 			{
-				ret = "SwitchLineClassCode" + "." + ret;
+				ret = "Switch_Line_Class_Code" + "." + ret;
 			}
 			return ret;
 		}
@@ -51,7 +51,7 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 			string ret = "SwitchGUID";
 			if (includeTableName)
 			{
-				ret = "SwitchLineClassCode" + "." + ret;
+				ret = "Switch_Line_Class_Code" + "." + ret;
 			}
 			return ret;
 		}
@@ -64,7 +64,7 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 			string ret = "Line_Class_Code";
 			if (includeTableName)
 			{
-				ret = "SwitchLineClassCode" + "." + ret;
+				ret = "Switch_Line_Class_Code" + "." + ret;
 			}
 			return ret;
 		}
@@ -74,7 +74,7 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 			string ret = "ClassOfServiceGUID";
 			if (includeTableName)
 			{
-				ret = "SwitchLineClassCode" + "." + ret;
+				ret = "Switch_Line_Class_Code" + "." + ret;
 			}
 			return ret;
 		}
@@ -84,7 +84,7 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 			string ret = "ClassOfRestrictionGUID";
 			if (includeTableName)
 			{
-				ret = "SwitchLineClassCode" + "." + ret;
+				ret = "Switch_Line_Class_Code" + "." + ret;
 			}
 			return ret;
 		}
@@ -94,7 +94,7 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 			string ret = "Set_Name";
 			if (includeTableName)
 			{
-				ret = "SwitchLineClassCode" + "." + ret;
+				ret = "Switch_Line_Class_Code" + "." + ret;
 			}
 			return ret;
 		}
@@ -104,8 +104,8 @@ namespace Unique.DTO.Table.SwitchLineClassCode
 	///	Holds reflected information about table or view 'SwitchLineClassCode'.
 	/// </summary>
 	[Serializable]
-	[TableOrView("SwitchLineClassCode")]
-	[TableName("SwitchLineClassCode")]
+	[TableOrView("Switch_Line_Class_Code")]
+	[TableName("Switch_Line_Class_Code")]
 	[Unique.Lib.NPoco.PrimaryKey("GUID")]
 	[ExplicitColumns]	
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField

@@ -14,7 +14,7 @@ namespace Unique.DTO.Table.SwitchReports
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "SwitchReports";
+		public const string TableOrViewName = "Switch Reports";
 		public const string FdGUID = "GUID";
 		public const string FdSwitchGUID = "SwitchGUID";
 		public const string FdReportName = "Report_Name";
@@ -27,7 +27,7 @@ namespace Unique.DTO.Table.SwitchReports
 	{
 		public string TableOrViewName()
 		{
-			return "SwitchReports";
+			return "Switch Reports";
 		}
 
 		public string FnGUID(bool includeTableName = false)
@@ -35,7 +35,7 @@ namespace Unique.DTO.Table.SwitchReports
 			string str = "GUID";
 			if (includeTableName)
 			{
-				str = "SwitchReports." + str;
+				str = "Switch Reports." + str;
 			}
 			return str;
 		}
@@ -45,7 +45,7 @@ namespace Unique.DTO.Table.SwitchReports
 			string str = "SwitchGUID";
 			if (includeTableName)
 			{
-				str = "SwitchReports." + str;
+				str = "Switch Reports." + str;
 			}
 			return str;
 		}
@@ -55,7 +55,7 @@ namespace Unique.DTO.Table.SwitchReports
 			string str = "Report_Name";
 			if (includeTableName)
 			{
-				str = "SwitchReports." + str;
+				str = "Switch Reports." + str;
 			}
 			return str;
 		}
@@ -65,7 +65,7 @@ namespace Unique.DTO.Table.SwitchReports
 			string str = "Report_Date";
 			if (includeTableName)
 			{
-				str = "SwitchReports." + str;
+				str = "Switch Reports." + str;
 			}
 			return str;
 		}
@@ -75,7 +75,7 @@ namespace Unique.DTO.Table.SwitchReports
 			string str = "Report_Data";
 			if (includeTableName)
 			{
-				str = "SwitchReports." + str;
+				str = "Switch Reports." + str;
 			}
 			return str;
 		}
@@ -85,7 +85,7 @@ namespace Unique.DTO.Table.SwitchReports
 			string str = "Report_Data_Size";
 			if (includeTableName)
 			{
-				str = "SwitchReports." + str;
+				str = "Switch Reports." + str;
 			}
 			return str;
 		}
@@ -96,8 +96,8 @@ namespace Unique.DTO.Table.SwitchReports
 	/// below. The two declarations must name the same column.
 	/// </summary>
 	[Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrView("SwitchReports")]
-    [Unique.Lib.NPoco.TableName("SwitchReports")]
+    [Unique.Utilities.DTO.Reflection.TableOrView("Switch Reports")]
+    [Unique.Lib.NPoco.TableName("Switch Reports")]
 	[Unique.Lib.NPoco.PrimaryKey("GUID")]
     [Unique.Lib.NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField

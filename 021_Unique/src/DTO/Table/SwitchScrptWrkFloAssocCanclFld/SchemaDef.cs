@@ -6,7 +6,7 @@ namespace Unique.DTO.Table.SwitchScrptWrkFloAssocCanclFld
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "SwitchScrptWrkFloAssocCanclFld";
+        public const string TableOrViewName = "SwitchScriptWorkFlowAssociationCancelFld";
         public const string FdCancelScriptWorkFlowGUID = "CancelScriptWorkFlowGUID";
         public const string FdScriptParameterSortPosition = "Script_Parameter_SortPosition";
         public const string FdCAIRSTableName = "CAIRS_Table_Name";

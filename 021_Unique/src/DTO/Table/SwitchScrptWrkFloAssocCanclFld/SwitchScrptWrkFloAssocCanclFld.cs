@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.SwitchScrptWrkFloAssocCanclFld
     /// that carry NPoco.Column.
     /// </summary>
     [Serializable()]
-    [TableOrView("SwitchScrptWrkFloAssocCanclFld")]
-    [NPoco.TableName("SwitchScrptWrkFloAssocCanclFld")]
+    [TableOrView("SwitchScriptWorkFlowAssociationCancelFld")]
+    [NPoco.TableName("SwitchScriptWorkFlowAssociationCancelFld")]
     [NPoco.PrimaryKey("CancelScriptWorkFlowGUID,Script_Parameter_SortPosition")]
     [NPoco.ExplicitColumns]
 

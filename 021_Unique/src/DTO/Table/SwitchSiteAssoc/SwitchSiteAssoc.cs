@@ -25,7 +25,7 @@ namespace Unique.DTO.Table.SwitchSiteAssoc
 
         public String TableOrViewName()
         {
-            return "SwitchSiteAssoc";
+            return "SwitchSiteAssociation";
         }
 
         public String FnGUID(Boolean includeTableName = false)
@@ -45,7 +45,7 @@ namespace Unique.DTO.Table.SwitchSiteAssoc
         }
 
         /// <summary>
-        /// FnSwitchGUID(true) gives "SwitchSiteAssoc.SwitchGUID"; the interface uses the bare name.
+        /// FnSwitchGUID(true) gives "SwitchSiteAssociation.SwitchGUID"; the interface uses the bare name.
         /// </summary>
         public String FnSwitchGUID(Boolean includeTableName = false)
         {
@@ -62,7 +62,7 @@ namespace Unique.DTO.Table.SwitchSiteAssoc
         /// Must equal TableOrViewName() in SchemaName; the attributes below take this constant
         /// while the association interface takes the method's literal.
         /// </summary>
-        public const String TableOrViewName = "SwitchSiteAssoc";
+        public const String TableOrViewName = "SwitchSiteAssociation";
         public const String FdGUID = "GUID";
         public const String FdSiteGUID = "SiteGUID";
         public const String FdSwitchGUID = "SwitchGUID";

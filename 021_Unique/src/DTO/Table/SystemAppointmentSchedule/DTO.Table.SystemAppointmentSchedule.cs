@@ -16,7 +16,7 @@ namespace Unique.DTO.Table.SystemAppointmentSchedule
         /// Must equal the literal returned by SchemaName.TableOrViewName(), which repeats the name
         /// rather than reading this constant.
         /// </summary>
-        public const string TableOrViewName = "SystemAppointmentSchedule";
+        public const string TableOrViewName = "SystemAppointmentScheduleOld";
         public const string FdGUID = "GUID";
         public const string FdSubject = "Subject";
         public const string FdDescription = "Description";
@@ -35,7 +35,7 @@ namespace Unique.DTO.Table.SystemAppointmentSchedule
 
     /// <summary>
     /// Column-name builder; each method returns the bare column name, or the name qualified with
-    /// "SystemAppointmentSchedule.".
+    /// "SystemAppointmentScheduleOld.".
     /// </summary>
     public class SchemaName
     {
@@ -43,7 +43,7 @@ namespace Unique.DTO.Table.SystemAppointmentSchedule
         /// <summary>
         /// SystemAppointmentSchedule
         /// </summary>
-        public string TableOrViewName() { return "SystemAppointmentSchedule"; }
+        public string TableOrViewName() { return "SystemAppointmentScheduleOld"; }
         /// <summary>
         /// GUID
         /// </summary>
@@ -92,7 +92,7 @@ namespace Unique.DTO.Table.SystemAppointmentSchedule
         public string FnOriginalStartDateAndTime(bool includeTableName = false)
         {
             // For example, FnOriginalStartDateAndTime(true) gives
-            // "SystemAppointmentSchedule.Original_Start_Date_And_Time". SQL needs the underscore
+            // "SystemAppointmentScheduleOld.Original_Start_Date_And_Time". SQL needs the underscore
             // spelling, not the property name.
             var result = Unique.DTO.Table.SystemAppointmentSchedule.SchemaDef.FdOriginalStartDateAndTime;
             if (includeTableName)
@@ -252,8 +252,8 @@ namespace Unique.DTO.Table.SystemAppointmentSchedule
     /// SystemAppointmentSchedule<br />
     /// </summary>
     [Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("SystemAppointmentSchedule")]
-    [Unique.Lib.NPoco.TableName("SystemAppointmentSchedule")]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("SystemAppointmentScheduleOld")]
+    [Unique.Lib.NPoco.TableName("SystemAppointmentScheduleOld")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [Unique.Lib.NPoco.ExplicitColumns]
     public class DTOBasic:

@@ -12,8 +12,8 @@ namespace Unique.DTO.Table.Template911
     /// mapping layer, and both must name the same database column.
     /// </summary>
     [Serializable]
-    [TableOrView("Template911")]
-    [TableName("Template911")]
+    [TableOrView("Interface911")]
+    [TableName("Interface911")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField

@@ -7,7 +7,7 @@ namespace Unique.DTO.Table.Template911
     /// from these constants, so a rename made here reaches both. Each value must match the database
     /// column exactly, underscores and case included.
     /// </summary>
-    public const string TableOrViewName = "Template911";
+    public const string TableOrViewName = "Interface911";
 
     public const string FdGUID = "GUID";
 

@@ -1,9 +1,9 @@
 namespace Unique.DTO.Table.Template911
 {
   /// <summary>
-  /// Gives each column name, bare or prefixed with "Template911." when includeTableName is true.
+  /// Gives each column name, bare or prefixed with "Interface911." when includeTableName is true.
   /// For example, FnRemoveXXPortsfromConfiguredSets(true) gives
-  /// "Template911.Remove_XX_Ports_from_Configured_Sets". No brackets or quotes are added, so
+  /// "Interface911.Remove_XX_Ports_from_Configured_Sets". No brackets or quotes are added, so
   /// callers that need quoted identifiers must add them.
   /// </summary>
   public class SchemaName
@@ -78,7 +78,7 @@ namespace Unique.DTO.Table.Template911
     }
 
     /// <summary>
-    /// FnLastDateTime(true) gives "Template911.Last_Date_Time". The qualified form is needed
+    /// FnLastDateTime(true) gives "Interface911.Last_Date_Time". The qualified form is needed
     /// wherever a joined table has a column of the same name.
     /// </summary>
     public string FnLastDateTime(bool includeTableName = false)

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.Template911ColumnMapping
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "Template911_ColumnMapping";
+        public const string TableOrViewName = "Interface911_ColumnMapping";
         public const string FdGuid = "Guid";
         public const string FdInterface911GUID = "Interface911GUID";
         public const string FdIndex911 = "Index_911";
@@ -29,19 +29,19 @@ namespace Unique.DTO.Table.Template911ColumnMapping
 
     public class SchemaName
     {
-        public string TableOrViewName() { return "Template911_ColumnMapping"; }
-        public string FnGuid(bool includeTableName = false) { string field = "Guid"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnInterface911GUID(bool includeTableName = false) { string field = "Interface911GUID"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnIndex911(bool includeTableName = false) { string field = "Index_911"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnTableName(bool includeTableName = false) { string field = "Table_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnFieldName(bool includeTableName = false) { string field = "Field_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnSetValue(bool includeTableName = false) { string field = "Set_Value"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnCiscoSourceName(bool includeTableName = false) { string field = "Cisco_Source_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnCiscoFieldName(bool includeTableName = false) { string field = "Cisco_Field_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnAS5300SourceName(bool includeTableName = false) { string field = "AS5300_Source_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnAS5300FieldName(bool includeTableName = false) { string field = "AS5300_Field_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnCALTETIXSourceName(bool includeTableName = false) { string field = "CALTETIX_Source_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
-        public string FnCALTETIXFieldName(bool includeTableName = false) { string field = "CALTETIX_Field_Name"; if (includeTableName) field = "Template911_ColumnMapping." + field; return field; }
+        public string TableOrViewName() { return "Interface911_ColumnMapping"; }
+        public string FnGuid(bool includeTableName = false) { string field = "Guid"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnInterface911GUID(bool includeTableName = false) { string field = "Interface911GUID"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnIndex911(bool includeTableName = false) { string field = "Index_911"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnTableName(bool includeTableName = false) { string field = "Table_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnFieldName(bool includeTableName = false) { string field = "Field_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnSetValue(bool includeTableName = false) { string field = "Set_Value"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnCiscoSourceName(bool includeTableName = false) { string field = "Cisco_Source_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnCiscoFieldName(bool includeTableName = false) { string field = "Cisco_Field_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnAS5300SourceName(bool includeTableName = false) { string field = "AS5300_Source_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnAS5300FieldName(bool includeTableName = false) { string field = "AS5300_Field_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnCALTETIXSourceName(bool includeTableName = false) { string field = "CALTETIX_Source_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
+        public string FnCALTETIXFieldName(bool includeTableName = false) { string field = "CALTETIX_Field_Name"; if (includeTableName) field = "Interface911_ColumnMapping." + field; return field; }
     }
 
     /// <summary>
@@ -49,8 +49,8 @@ namespace Unique.DTO.Table.Template911ColumnMapping
     /// the record cannot be passed where that interface is required.
     /// </summary>
     [Serializable]
-    [TableOrView("Template911_ColumnMapping")]
-    [NPoco.TableName("Template911_ColumnMapping"), NPoco.PrimaryKey("Guid"), NPoco.ExplicitColumns]
+    [TableOrView("Interface911_ColumnMapping")]
+    [NPoco.TableName("Interface911_ColumnMapping"), NPoco.PrimaryKey("Guid"), NPoco.ExplicitColumns]
     public class DTOBasic : IDTOBase
     {
         /// <summary>

@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.Template911DialPlans
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "Template911_DialPlans";
+        public const string TableOrViewName = "Interface911_DialPlans";
         public const string FdGUID = "GUID";
         public const string FdInterface911GUID = "Interface911GUID";
         public const string FdNumberPlanMainGUID = "NumberPlanMainGUID";
@@ -21,15 +21,15 @@ namespace Unique.DTO.Table.Template911DialPlans
 
     public class SchemaName
     {
-        public string TableOrViewName() { return "Template911_DialPlans"; }
-        public string FnGUID(bool includeTableName = false) { string field = "GUID"; if (includeTableName) field = "Template911_DialPlans." + field; return field; }
-        public string FnInterface911GUID(bool includeTableName = false) { string field = "Interface911GUID"; if (includeTableName) field = "Template911_DialPlans." + field; return field; }
-        public string FnNumberPlanMainGUID(bool includeTableName = false) { string field = "NumberPlanMainGUID"; if (includeTableName) field = "Template911_DialPlans." + field; return field; }
+        public string TableOrViewName() { return "Interface911_DialPlans"; }
+        public string FnGUID(bool includeTableName = false) { string field = "GUID"; if (includeTableName) field = "Interface911_DialPlans." + field; return field; }
+        public string FnInterface911GUID(bool includeTableName = false) { string field = "Interface911GUID"; if (includeTableName) field = "Interface911_DialPlans." + field; return field; }
+        public string FnNumberPlanMainGUID(bool includeTableName = false) { string field = "NumberPlanMainGUID"; if (includeTableName) field = "Interface911_DialPlans." + field; return field; }
     }
 
     [Serializable]
-    [TableOrView("Template911_DialPlans")]
-    [NPoco.TableName("Template911_DialPlans"), NPoco.PrimaryKey("GUID"), NPoco.ExplicitColumns]
+    [TableOrView("Interface911_DialPlans")]
+    [NPoco.TableName("Interface911_DialPlans"), NPoco.PrimaryKey("GUID"), NPoco.ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField
     {
         /// <summary>

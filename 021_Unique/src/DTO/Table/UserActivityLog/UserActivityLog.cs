@@ -17,7 +17,7 @@ namespace Unique.DTO.Table.UserActivityLog
 	 /// Compile-time constants, so these can go into attribute arguments and switch cases. Each one
 	 /// must match the SchemaName string and the column attribute for the same field.
 	 /// </summary>
-	 public const string TableOrViewName = "UserActivityLog";
+	 public const string TableOrViewName = "User_Activity_Log";
 	 public const string FdGUID = "GUID";
 	 public const string FdUserGUID = "UserGUID";
 	 public const string FdActionGUID = "ActionGUID";
@@ -33,11 +33,11 @@ namespace Unique.DTO.Table.UserActivityLog
 	{
 	 public string TableOrViewName()
 	 {
-		return "UserActivityLog";
+		return "User_Activity_Log";
 	 }
 
 	 /// <summary>
-	 /// Example: FnGUID() gives "GUID" and FnGUID(true) gives "UserActivityLog.GUID". Use the
+	 /// Example: FnGUID() gives "GUID" and FnGUID(true) gives "User_Activity_Log.GUID". Use the
 	 /// qualified form in joins, since other tables such as UserActivityLogFieldDetail also have a
 	 /// GUID column.
 	 /// </summary>
@@ -46,7 +46,7 @@ namespace Unique.DTO.Table.UserActivityLog
 		string a = "GUID";
 		if (includeTableName)
 		{
-		  a = "UserActivityLog." + a;
+		  a = "User_Activity_Log." + a;
 		}
 		return a;
 	 }
@@ -55,7 +55,7 @@ namespace Unique.DTO.Table.UserActivityLog
 		string a = "UserGUID";
 		if (includeTableName)
 		{
-		  a = "UserActivityLog." + a;
+		  a = "User_Activity_Log." + a;
 		}
 		return a;
 	 }
@@ -64,7 +64,7 @@ namespace Unique.DTO.Table.UserActivityLog
 		string a = "ActionGUID";
 		if (includeTableName)
 		{
-		  a = "UserActivityLog." + a;
+		  a = "User_Activity_Log." + a;
 		}
 		return a;
 	 }
@@ -77,7 +77,7 @@ namespace Unique.DTO.Table.UserActivityLog
 		string a = "Activity_Date";
 		if (includeTableName)
 		{
-		  a = "UserActivityLog." + a;
+		  a = "User_Activity_Log." + a;
 		}
 		return a;
 	 }
@@ -86,7 +86,7 @@ namespace Unique.DTO.Table.UserActivityLog
 		string a = "Source";
 		if (includeTableName)
 		{
-		  a = "UserActivityLog." + a;
+		  a = "User_Activity_Log." + a;
 		}
 		return a;
 	 }
@@ -95,7 +95,7 @@ namespace Unique.DTO.Table.UserActivityLog
 		string a = "WorkOrderNumber";
 		if (includeTableName)
 		{
-		  a = "UserActivityLog." + a;
+		  a = "User_Activity_Log." + a;
 		}
 		return a;
 	 }
@@ -104,8 +104,8 @@ namespace Unique.DTO.Table.UserActivityLog
 
 
     [Serializable]
-    [TableOrViewAttribute("UserActivityLog")]
-    [TableName("UserActivityLog")]
+    [TableOrViewAttribute("User_Activity_Log")]
+    [TableName("User_Activity_Log")]
     [Unique.Lib.NPoco.PrimaryKey("GUID")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase, GUIDField

@@ -22,31 +22,31 @@ namespace Unique.DTO.Table.UserActivityLogModelState
         /// </summary>
         public string TableOrViewName()
         {
-            return "UserActivityLogModelState";
+            return "User_Activity_Log_ModelState";
         }
 
         public string FnLogGUID(bool includeTableName = false)
         {
-            return includeTableName ? "UserActivityLogModelState.LogGUID" : "LogGUID";
+            return includeTableName ? "User_Activity_Log_ModelState.LogGUID" : "LogGUID";
         }
         public string FnModelStateHash(bool includeTableName = false)
         {
-            return includeTableName ? "UserActivityLogModelState.ModelStateHash" : "ModelStateHash";
+            return includeTableName ? "User_Activity_Log_ModelState.ModelStateHash" : "ModelStateHash";
         }
         public string FnModelStateSize(bool includeTableName = false)
         {
-            return includeTableName ? "UserActivityLogModelState.ModelStateSize" : "ModelStateSize";
+            return includeTableName ? "User_Activity_Log_ModelState.ModelStateSize" : "ModelStateSize";
         }
     }
 
     /// <summary>
     /// LogGUID alone is the key, so there is at most one model state row per log entry.
     /// </summary>
-    [Unique.Lib.NPoco.TableName("UserActivityLogModelState")]
+    [Unique.Lib.NPoco.TableName("User_Activity_Log_ModelState")]
     [Unique.Lib.NPoco.PrimaryKey("LogGUID")]
     [Unique.Lib.NPoco.ExplicitColumns]
     [Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("UserActivityLogModelState")]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("User_Activity_Log_ModelState")]
     public class DTOBasic : IDTOBase
     {
         [Unique.Lib.NPoco.Column("LogGUID")]

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.UserActivityLogModelState
         /// Each constant must match the Column name on the DTOBasic property. A change needs
         /// callers rebuilt.
         /// </summary>
-        public const string TableOrViewName = "UserActivityLogModelState";
+        public const string TableOrViewName = "User_Activity_Log_ModelState";
         public const string FdLogGUID = "LogGUID";
         public const string FdModelStateHash = "ModelStateHash";
         public const string FdModelStateSize = "ModelStateSize";

@@ -22,16 +22,16 @@ namespace Unique.DTO.Table.UserActivityLogRelatedGUID
         /// </summary>
         public string TableOrViewName()
         {
-            return "UserActivityLogRelatedGUID";
+            return "User_Activity_Log_RelatedGUID";
         }
 
         public string FnLogGUID(bool includeTableName = false)
         {
-            return includeTableName ? "UserActivityLogRelatedGUID.LogGUID" : "LogGUID";
+            return includeTableName ? "User_Activity_Log_RelatedGUID.LogGUID" : "LogGUID";
         }
         public string FnRelatedGUID(bool includeTableName = false)
         {
-            return includeTableName ? "UserActivityLogRelatedGUID.RelatedGUID" : "RelatedGUID";
+            return includeTableName ? "User_Activity_Log_RelatedGUID.RelatedGUID" : "RelatedGUID";
         }
     }
 
@@ -39,11 +39,11 @@ namespace Unique.DTO.Table.UserActivityLogRelatedGUID
     /// Composite key over both columns. One log may link many related GUIDs, but each pair appears
     /// once. With no single GUID column, this type does not implement GUIDField.
     /// </summary>
-    [Unique.Lib.NPoco.TableName("UserActivityLogRelatedGUID")]
+    [Unique.Lib.NPoco.TableName("User_Activity_Log_RelatedGUID")]
     [Unique.Lib.NPoco.PrimaryKey("LogGUID,RelatedGUID")]
     [Unique.Lib.NPoco.ExplicitColumns]
     [Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("UserActivityLogRelatedGUID")]
+    [Unique.Utilities.DTO.Reflection.TableOrViewAttribute("User_Activity_Log_RelatedGUID")]
     public class DTOBasic : IDTOBase
     {
         [Unique.Lib.NPoco.Column("LogGUID")]

@@ -12,7 +12,7 @@ namespace Unique.DTO.Table.UserActivityLogRelatedGUID
         /// Each constant must match the Column name on the DTOBasic property. A change needs
         /// callers rebuilt.
         /// </summary>
-        public const string TableOrViewName = "UserActivityLogRelatedGUID";
+        public const string TableOrViewName = "User_Activity_Log_RelatedGUID";
         public const string FdLogGUID = "LogGUID";
         public const string FdRelatedGUID = "RelatedGUID";
     }

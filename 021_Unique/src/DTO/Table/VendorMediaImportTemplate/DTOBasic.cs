@@ -8,8 +8,8 @@ namespace Unique.DTO.Table.VendorMediaImportTemplate
     /// Column are mapped.
     /// </summary>
     [Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrView("VendorMediaImportTemplate")]
-    [TableName("VendorMediaImportTemplate")]
+    [Unique.Utilities.DTO.Reflection.TableOrView("Vendor_Media_Import_Templates")]
+    [TableName("Vendor_Media_Import_Templates")]
     [PrimaryKey("GUID")]
     [Lib.NPoco.ExplicitColumns]
     public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField

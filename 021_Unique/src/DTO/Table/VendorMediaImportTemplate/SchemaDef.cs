@@ -6,7 +6,7 @@ namespace Unique.DTO.Table.VendorMediaImportTemplate
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "VendorMediaImportTemplate";
+        public const string TableOrViewName = "Vendor_Media_Import_Templates";
 
         /// <summary>
         /// Each value must match the Column attribute on DTOBasic and the string returned by the

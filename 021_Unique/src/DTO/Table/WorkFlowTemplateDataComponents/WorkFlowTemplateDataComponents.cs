@@ -11,7 +11,7 @@ namespace Unique.DTO.Table.WorkFlowTemplateDataComponents
 public class SchemaDef
 {
 	/// <summary>Table Name</summary>
-	public const string TableOrViewName = "WorkFlowTemplateDataComponents";
+	public const string TableOrViewName = "WorkOrdersWorkFlowTemplateDataComponents";
 
 	#region Field Names
 
@@ -44,7 +44,7 @@ public class SchemaName
   	public string FnGUID(bool includeTableName = false){ string  str = SchemaDef.FdGUID; if (includeTableName) { str = SchemaDef.TableOrViewName + "." + str; } return (str); }
   	public string FnWorkFlowTemplateGUID(bool includeTableName = false){ string  str = SchemaDef.FdWorkFlowTemplateGUID; if (includeTableName) { str = SchemaDef.TableOrViewName + "." + str; } return (str); }
   	/// <summary>
-  	/// FnDataComponent(true) gives "WorkFlowTemplateDataComponents.Data_Component". The column name
+  	/// FnDataComponent(true) gives "WorkOrdersWorkFlowTemplateDataComponents.Data_Component". The column name
   	/// has an underscore that the property name lacks.
   	/// </summary>
   	public string FnDataComponent(bool includeTableName = false){ string  str = SchemaDef.FdDataComponent; if (includeTableName) { str = SchemaDef.TableOrViewName + "." + str; } return (str); }
@@ -58,8 +58,8 @@ namespace Unique.DTO.Table.WorkFlowTemplateDataComponents
 /// Defines the database schema.
 /// </summary>
 [Serializable]
-[Unique.Utilities.DTO.Reflection.TableOrView("WorkFlowTemplateDataComponents")]
-[TableName("WorkFlowTemplateDataComponents")]
+[Unique.Utilities.DTO.Reflection.TableOrView("WorkOrdersWorkFlowTemplateDataComponents")]
+[TableName("WorkOrdersWorkFlowTemplateDataComponents")]
 [PrimaryKey("Data_Component,WorkFlowTemplateGUID")]
 [ExplicitColumns]
 public class DTOBasic : IDTOBase , GUIDField

@@ -16,7 +16,7 @@ namespace Unique.DTO.Table.WorkOrderMain
 		/// SchemaName.TableOrViewName returns this value and uses it as the prefix for qualified
 		/// names. Renaming it changes every qualified column name at once.
 		/// </summary>
-		public const string TableOrViewName = "WorkOrderMain";
+		public const string TableOrViewName = "Work_Order_Main";
 		public const string FdGUID = "GUID";
 		public const string FdOrderNumber = "Order_Number";
 		public const string FdSiteGUID = "SiteGUID";
@@ -113,7 +113,7 @@ namespace Unique.DTO.Table.WorkOrderMain
         }
 		
 		/// <summary>
-		/// FnGUID() returns "GUID", and FnGUID(true) returns "WorkOrderMain.GUID". The qualified
+		/// FnGUID() returns "GUID", and FnGUID(true) returns "Work_Order_Main.GUID". The qualified
 		/// form tells the two apart when a joined table also has a GUID column.
 		/// </summary>
 		public string FnGUID(bool includeTableName = false)
@@ -179,7 +179,7 @@ namespace Unique.DTO.Table.WorkOrderMain
 		}
 
 		/// <summary>
-		/// With the table prefix this gives "WorkOrderMain.Created_By_User_GUID", with the
+		/// With the table prefix this gives "Work_Order_Main.Created_By_User_GUID", with the
 		/// underscores kept exactly as in SchemaDef.
 		/// </summary>
 		public string FnCreatedByUserGUID(bool includeTableName = false)
@@ -440,7 +440,7 @@ namespace Unique.DTO.Table.WorkOrderMain
 		}
 
 		/// <summary>
-		/// FnOrderTroubleMisc1(true) returns "WorkOrderMain.Order_Trouble_Misc_1". The same pattern
+		/// FnOrderTroubleMisc1(true) returns "Work_Order_Main.Order_Trouble_Misc_1". The same pattern
 		/// runs through FnOrderTroubleMisc30.
 		/// </summary>
 		public string FnOrderTroubleMisc1(bool includeTableName = false)

@@ -11,23 +11,23 @@ namespace Unique.DTO.View.BilledAssnItemLastRunDate {
 	/// other assemblies.
 	/// </summary>
 	public class SchemaDef {
-		public const string TableOrViewName = "BilledAssnItemLastRunDate";
+		public const string TableOrViewName = "BilledAssignmentItemLastRunDate";
 		public const string FdGUID = "GUID";
 		public const string FdLastRunDate = "Last_Run_Date";
 	}
 	public class SchemaName {
-		public string TableOrViewName() { return "BilledAssnItemLastRunDate"; }
-		public string FnGUID(bool includeTableName = false) { string name = "GUID"; if (includeTableName) { name = "BilledAssnItemLastRunDate."+name; } return name; }
+		public string TableOrViewName() { return "BilledAssignmentItemLastRunDate"; }
+		public string FnGUID(bool includeTableName = false) { string name = "GUID"; if (includeTableName) { name = "BilledAssignmentItemLastRunDate."+name; } return name; }
 		/// <summary>
-		/// FnLastRunDate(true) returns "BilledAssnItemLastRunDate.Last_Run_Date".
+		/// FnLastRunDate(true) returns "BilledAssignmentItemLastRunDate.Last_Run_Date".
 		/// </summary>
-		public string FnLastRunDate(bool includeTableName = false) { string name = "Last_Run_Date"; if (includeTableName) { name = "BilledAssnItemLastRunDate."+name; } return name; }
+		public string FnLastRunDate(bool includeTableName = false) { string name = "Last_Run_Date"; if (includeTableName) { name = "BilledAssignmentItemLastRunDate."+name; } return name; }
 	}
 
 	/// <summary>DTO file for table 'BilledAssnItemLastRunDate' - Represents a row in database.</summary>
 	[Serializable]
-	[TableOrViewAttribute("BilledAssnItemLastRunDate")]
-	[TableName("BilledAssnItemLastRunDate")]
+	[TableOrViewAttribute("BilledAssignmentItemLastRunDate")]
+	[TableName("BilledAssignmentItemLastRunDate")]
 	[ExplicitColumns]
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField {
 

@@ -13,7 +13,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
         /// <summary>
         /// Repeated as a literal prefix in every SchemaName method, so change all of them together.
         /// </summary>
-        public const string TableOrViewName = "ConfigurationPackageRelatedServices";
+        public const string TableOrViewName = "SchemaPortalConfigurationPackageRelatedServices";
 
         public const string FdGUID = "GUID";
         public const string FdPackageGUID = "PackageGUID";
@@ -40,13 +40,13 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 	}
     /// <summary>
     /// Instance methods that return column names, either bare or qualified with
-    /// "ConfigurationPackageRelatedServices.".
+    /// "SchemaPortalConfigurationPackageRelatedServices.".
     /// </summary>
     public class SchemaName
     {
         public string TableOrViewName()
         {
-            return "ConfigurationPackageRelatedServices";
+            return "SchemaPortalConfigurationPackageRelatedServices";
         }
 
         public string FnGUID(bool includeTableName = false)
@@ -54,14 +54,14 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdGUID;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
 
         /// <summary>
         /// FnPackageGUID() gives "PackageGUID" and FnPackageGUID(true) gives
-        /// "ConfigurationPackageRelatedServices.PackageGUID". Nothing is quoted or escaped.
+        /// "SchemaPortalConfigurationPackageRelatedServices.PackageGUID". Nothing is quoted or escaped.
         /// </summary>
         public string FnPackageGUID(bool includeTableName = false)
         {
@@ -69,7 +69,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
             string fieldName = SchemaDef.FdPackageGUID;
             // The result depends only on this flag; the method reads no other state.
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -79,7 +79,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdSortPosition;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -89,7 +89,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdPackageName;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -99,7 +99,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdVendorName;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -109,7 +109,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdEquipmentOrServiceType;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -119,7 +119,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdEquipmentorServiceName;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -129,7 +129,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdPartName;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -139,7 +139,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdRecurringCost;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -149,7 +149,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdESMisc1;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -159,7 +159,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdESMisc2;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -169,7 +169,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdESMisc3;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -179,7 +179,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdESMisc4;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }
@@ -189,7 +189,7 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
 
             string fieldName = SchemaDef.FdESMisc5;
             if (includeTableName)
-                fieldName = "ConfigurationPackageRelatedServices." + fieldName;
+                fieldName = "SchemaPortalConfigurationPackageRelatedServices." + fieldName;
 
             return fieldName;
         }

@@ -14,8 +14,8 @@ namespace Unique.DTO.View.ConfigurationPackageRelatedServices
   /// SchemaDef, so each name must stay identical in both attribute sets and match the view exactly.
   /// </summary>
   [Serializable]
-  [TableOrView("ConfigurationPackageRelatedServices")]
-  [TableName("ConfigurationPackageRelatedServices")]
+  [TableOrView("SchemaPortalConfigurationPackageRelatedServices")]
+  [TableName("SchemaPortalConfigurationPackageRelatedServices")]
   [ExplicitColumns]
   public class DTOBasic : IDTOBase, GUIDField
   {

@@ -7,8 +7,8 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 	using Unique.DTO.View.DirNumberAssignedBySwitch;
 
 	[Serializable()]
-	[TableOrView("DirNumberAssignedBySwitch")]
-	[TableName("DirNumberAssignedBySwitch")]
+	[TableOrView("DirectoryNumberAssignedBySwitch")]
+	[TableName("DirectoryNumberAssignedBySwitch")]
 	[ExplicitColumns()]	
     public class DTOBasic : IDTOBase,  Unique.CoreBase.DTO.GUIDField
 	{

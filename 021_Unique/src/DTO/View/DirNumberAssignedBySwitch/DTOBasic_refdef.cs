@@ -6,7 +6,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 	/// </summary>
 	public  class SchemaDef
 	{
-			public const string TableOrViewName = "DirNumberAssignedBySwitch";
+			public const string TableOrViewName = "DirectoryNumberAssignedBySwitch";
 					public const string  FdGUID = "GUID";
 					public const string  FdNumberPlanGUID = "NumberPlanGUID";
 					public const string  FdDirectoryNumber = "Directory_Number";
@@ -19,7 +19,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 	
 	/// <summary>
 	/// Passing true qualifies a name with the view, so FnPortNumber(true) returns
-	/// "DirNumberAssignedBySwitch.Port_Number". That form is needed when a joined table has a
+	/// "DirectoryNumberAssignedBySwitch.Port_Number". That form is needed when a joined table has a
 	/// column of the same name, such as GUID or SwitchGUID.
 	/// </summary>
 	public class SchemaName
@@ -27,7 +27,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 	
 			public string TableOrViewName()
 			{				
-				return "DirNumberAssignedBySwitch";
+				return "DirectoryNumberAssignedBySwitch";
 			}
 		//------------------------
 		public string FnGUID(bool includeTableName = false )
@@ -36,7 +36,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;
@@ -49,7 +49,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;
@@ -62,7 +62,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;
@@ -75,7 +75,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;
@@ -88,7 +88,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;
@@ -101,7 +101,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;
@@ -114,7 +114,7 @@ namespace Unique.DTO.View.DirNumberAssignedBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAssignedBySwitch." + result;
+				result = "DirectoryNumberAssignedBySwitch." + result;
 			}
 			
 			return result;

@@ -7,8 +7,8 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 	using Unique.DTO.View.DirNumberAvailableBySwitch;
 
 	[Serializable()]
-	[TableOrView("DirNumberAvailableBySwitch")]
-	[TableName("DirNumberAvailableBySwitch")]
+	[TableOrView("DirectoryNumberAvailableBySwitch")]
+	[TableName("DirectoryNumberAvailableBySwitch")]
 	[ExplicitColumns()]	
     public class DTOBasic : IDTOBase,  Unique.CoreBase.DTO.GUIDField
 	{

@@ -7,7 +7,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 	/// </summary>
 	public  class SchemaDef
 	{
-			public const string TableOrViewName = "DirNumberAvailableBySwitch";
+			public const string TableOrViewName = "DirectoryNumberAvailableBySwitch";
 					public const string  FdGUID = "GUID";
 					public const string  FdNumberPlanGUID = "NumberPlanGUID";
 					public const string  FdDirectoryNumber = "Directory_Number";
@@ -19,14 +19,14 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 	
 	/// <summary>
 	/// Gives the same names through instance methods. Passing true prefixes the view name, so
-	/// FnSwitchGUID(true) gives "DirNumberAvailableBySwitch.SwitchGUID". The names are neither
+	/// FnSwitchGUID(true) gives "DirectoryNumberAvailableBySwitch.SwitchGUID". The names are neither
 	/// bracketed nor quoted.
 	/// </summary>
 	public class SchemaName	{
 	
 			public string TableOrViewName()
 			{				
-				return "DirNumberAvailableBySwitch";
+				return "DirectoryNumberAvailableBySwitch";
 			}
 		//------------------------
 		public string FnGUID(bool includeTableName = false )
@@ -35,7 +35,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAvailableBySwitch." + result;
+				result = "DirectoryNumberAvailableBySwitch." + result;
 			}
 			
 			return result;
@@ -48,7 +48,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAvailableBySwitch." + result;
+				result = "DirectoryNumberAvailableBySwitch." + result;
 			}
 			
 			return result;
@@ -61,7 +61,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAvailableBySwitch." + result;
+				result = "DirectoryNumberAvailableBySwitch." + result;
 			}
 			
 			return result;
@@ -74,7 +74,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAvailableBySwitch." + result;
+				result = "DirectoryNumberAvailableBySwitch." + result;
 			}
 			
 			return result;
@@ -87,7 +87,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAvailableBySwitch." + result;
+				result = "DirectoryNumberAvailableBySwitch." + result;
 			}
 			
 			return result;
@@ -100,7 +100,7 @@ namespace Unique.DTO.View.DirNumberAvailableBySwitch
 			
 			if(includeTableName)
 			{
-				result = "DirNumberAvailableBySwitch." + result;
+				result = "DirectoryNumberAvailableBySwitch." + result;
 			}
 			
 			return result;

@@ -11,8 +11,8 @@ namespace Unique.DTO.View.PortalDynamicDetail
 	/// nullable or reference type, so the others may come back empty.
 	/// </summary>
 	[Serializable]
-	[TableOrView("PortalDynamicDetail")]
-	[TableName("PortalDynamicDetail")]
+	[TableOrView("SchemaPortalDynamicDetail")]
+	[TableName("SchemaPortalDynamicDetail")]
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{

@@ -6,7 +6,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "PortalDynamicDetail";
+		public const string TableOrViewName = "SchemaPortalDynamicDetail";
 		public const string FdItemNumberorName = "Item_Number_or_Name";
 		public const string FdCallType = "Call_Type";
 		public const string FdCost = "Cost";

@@ -3,7 +3,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 	#region ========== SchemaName ==========
 	/// <summary>
 	/// Instance form of SchemaDef for PortalDynamicDetail. Every method returns the bare column
-	/// name by default. With includeTableName true, it prefixes "PortalDynamicDetail.". The strings
+	/// name by default. With includeTableName true, it prefixes "SchemaPortalDynamicDetail.". The strings
 	/// must stay equal to the SchemaDef constants and the DTOBasic Column attributes, or generated
 	/// SQL names a column the view lacks.
 	/// </summary>
@@ -11,11 +11,11 @@ namespace Unique.DTO.View.PortalDynamicDetail
 	{
 		public string TableOrViewName()
 		{
-			return "PortalDynamicDetail";
+			return "SchemaPortalDynamicDetail";
 		}
 		
 		/// <summary>
-		/// Example: FnItemNumberorName(true) gives "PortalDynamicDetail.Item_Number_or_Name". The
+		/// Example: FnItemNumberorName(true) gives "SchemaPortalDynamicDetail.Item_Number_or_Name". The
 		/// qualified form keeps a column unambiguous when a join brings in the same name.
 		/// </summary>
 		public string FnItemNumberorName(bool includeTableName = false)
@@ -23,7 +23,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Item_Number_or_Name";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -34,7 +34,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Call_Type";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -49,7 +49,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Cost";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -60,7 +60,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Date_and_Time";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -71,7 +71,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Called_Number";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -82,7 +82,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Country";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -93,7 +93,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "State";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -104,7 +104,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "City";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -119,7 +119,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Duration_in_Seconds";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -130,7 +130,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Data_Usage_In_KB";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -145,7 +145,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_1";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -156,7 +156,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_2";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -167,7 +167,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_3";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -178,7 +178,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_4";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -189,7 +189,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_5";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -200,7 +200,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_6";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -211,7 +211,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_7";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -222,7 +222,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_8";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -233,7 +233,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_9";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -244,7 +244,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Miscellaneous_10";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -258,7 +258,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "BillingPeriodGUID";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -269,7 +269,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "CustomerCodeGUID";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -280,7 +280,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Customer_Code";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -295,7 +295,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Vendor_Name";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -306,7 +306,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "VendorInvoiceGUID";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -317,7 +317,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Invoice_Date";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;
@@ -328,7 +328,7 @@ namespace Unique.DTO.View.PortalDynamicDetail
 			string columnName = "Release_Date";
 			if (includeTableName)
 			{
-				columnName = "PortalDynamicDetail." + columnName;
+				columnName = "SchemaPortalDynamicDetail." + columnName;
 			}
 			
 			return columnName;

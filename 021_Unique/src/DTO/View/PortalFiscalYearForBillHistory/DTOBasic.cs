@@ -11,8 +11,8 @@ namespace Unique.DTO.View.PortalFiscalYearForBillHistory
 	/// string, so any ordering on it is textual.
 	/// </summary>
 	[Serializable]
-	[TableOrView("PortalFiscalYearForBillHistory")]
-	[TableName("PortalFiscalYearForBillHistory")]
+	[TableOrView("PortalFiscalYearForBilledHistory")]
+	[TableName("PortalFiscalYearForBilledHistory")]
 	[ExplicitColumns]
 	public class DTOBasic: IDTOBase
 	{

@@ -6,7 +6,7 @@ namespace Unique.DTO.View.PortalFiscalYearForBillHistory
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "PortalFiscalYearForBillHistory";
+		public const string TableOrViewName = "PortalFiscalYearForBilledHistory";
 		public const string FdFiscalYear = "Fiscal_Year";
 		public const string FdSubscriberGUID = "SubscriberGUID";
 	}

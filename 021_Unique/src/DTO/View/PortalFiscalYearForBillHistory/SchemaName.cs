@@ -8,11 +8,11 @@ namespace Unique.DTO.View.PortalFiscalYearForBillHistory
 	{
 		public string TableOrViewName()
 		{
-			return "PortalFiscalYearForBillHistory";
+			return "PortalFiscalYearForBilledHistory";
 		}
 		
 		/// <summary>
-		/// With includeTableName set, this gives "PortalFiscalYearForBillHistory.Fiscal_Year" for
+		/// With includeTableName set, this gives "PortalFiscalYearForBilledHistory.Fiscal_Year" for
 		/// queries that join other sources.
 		/// </summary>
 		public string FnFiscalYear(bool includeTableName = false)
@@ -20,7 +20,7 @@ namespace Unique.DTO.View.PortalFiscalYearForBillHistory
 			string columnName = "Fiscal_Year";
 			if (includeTableName)
 			{
-				columnName = "PortalFiscalYearForBillHistory." + columnName;
+				columnName = "PortalFiscalYearForBilledHistory." + columnName;
 			}
 			
 			return columnName;
@@ -31,7 +31,7 @@ namespace Unique.DTO.View.PortalFiscalYearForBillHistory
 			string columnName = "SubscriberGUID";
 			if (includeTableName)
 			{
-				columnName = "PortalFiscalYearForBillHistory." + columnName;
+				columnName = "PortalFiscalYearForBilledHistory." + columnName;
 			}
 			
 			return columnName;

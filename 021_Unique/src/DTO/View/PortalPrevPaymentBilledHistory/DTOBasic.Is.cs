@@ -8,7 +8,7 @@ namespace Unique.DTO.View.PortalPrevPaymentBilledHistory
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = "PortalPrevPaymentBilledHistory";
+		public const string TableOrViewName = "PortalPrevPaymentsBilledHistory";
 		public const string FdBillingAccountGUID = "BillingAccountGUID";
 		public const string FdReceivedDate = "Received_Date";
 		public const string FdAmountReceived = "Amount_Received";
@@ -18,38 +18,38 @@ namespace Unique.DTO.View.PortalPrevPaymentBilledHistory
 
 	public class SchemaName
 	{
-		public string TableOrViewName() { return "PortalPrevPaymentBilledHistory";}
+		public string TableOrViewName() { return "PortalPrevPaymentsBilledHistory";}
 		/// <summary>
-		/// FnBillingAccountGUID(true) gives "PortalPrevPaymentBilledHistory.BillingAccountGUID".
+		/// FnBillingAccountGUID(true) gives "PortalPrevPaymentsBilledHistory.BillingAccountGUID".
 		/// </summary>
 		public string FnBillingAccountGUID(bool includeTableName = false)
 		{
 			string fieldname = "BillingAccountGUID";
-			if(includeTableName) { fieldname = "PortalPrevPaymentBilledHistory." +fieldname; }
+			if(includeTableName) { fieldname = "PortalPrevPaymentsBilledHistory." +fieldname; }
 			return fieldname;
 		}
 		public string FnReceivedDate(bool includeTableName = false)
 		{
 			string fieldname = "Received_Date";
-			if(includeTableName) { fieldname = "PortalPrevPaymentBilledHistory." +fieldname; }
+			if(includeTableName) { fieldname = "PortalPrevPaymentsBilledHistory." +fieldname; }
 			return fieldname;
 		}
 		public string FnAmountReceived(bool includeTableName = false)
 		{
 			string fieldname = "Amount_Received";
-			if(includeTableName) { fieldname = "PortalPrevPaymentBilledHistory." +fieldname; }
+			if(includeTableName) { fieldname = "PortalPrevPaymentsBilledHistory." +fieldname; }
 			return fieldname;
 		}
 		public string FnBillFromDate(bool includeTableName = false)
 		{
 			string fieldname = "Bill_From_Date";
-			if(includeTableName) { fieldname = "PortalPrevPaymentBilledHistory." +fieldname; }
+			if(includeTableName) { fieldname = "PortalPrevPaymentsBilledHistory." +fieldname; }
 			return fieldname;
 		}
 		public string FnSubscriberGUID(bool includeTableName = false)
 		{
 			string fieldname = "SubscriberGUID";
-			if(includeTableName) { fieldname = "PortalPrevPaymentBilledHistory." +fieldname; }
+			if(includeTableName) { fieldname = "PortalPrevPaymentsBilledHistory." +fieldname; }
 			return fieldname;
 		}
 	}
@@ -59,8 +59,8 @@ namespace Unique.DTO.View.PortalPrevPaymentBilledHistory
 	/// implement GUIDField.
 	/// </summary>
 	[System.SerializableAttribute]
-	[Unique.Utilities.DTO.Reflection.TableOrViewAttribute("PortalPrevPaymentBilledHistory")]
-	[Unique.Lib.NPoco.TableName("PortalPrevPaymentBilledHistory")]
+	[Unique.Utilities.DTO.Reflection.TableOrViewAttribute("PortalPrevPaymentsBilledHistory")]
+	[Unique.Lib.NPoco.TableName("PortalPrevPaymentsBilledHistory")]
 	[Unique.Lib.NPoco.ExplicitColumns]
 	public class DTOBasic : Unique.CoreBase.DTO.IDTOBase
 	{

@@ -16,7 +16,7 @@ public class SchemaDef
 	/// These must equal the SchemaName strings and the Column attributes.
 	/// PortalTCOOneTimeChargeSummary has the same column set.
 	/// </summary>
-	public const string TableOrViewName="PortalTCORecurChargeSummary";
+	public const string TableOrViewName="PortalTCORecurringChargeSummary";
 	public const string FdBilledHistoryGUID="BilledHistoryGUID";
 	public const string FdItem="Item";
 	public const string FdItemCost="ItemCost";
@@ -29,66 +29,66 @@ public class SchemaDef
 
 /// <summary>
 /// Each method returns the bare column name, or the view-prefixed one with includeTableName true.
-/// For example, FnTotalQuantity(true) gives "PortalTCORecurChargeSummary.TotalQuantity".
+/// For example, FnTotalQuantity(true) gives "PortalTCORecurringChargeSummary.TotalQuantity".
 /// </summary>
 public class SchemaName {
 	public string TableOrViewName(){
-		return "PortalTCORecurChargeSummary";
+		return "PortalTCORecurringChargeSummary";
 	}
 	public string FnBilledHistoryGUID(bool includeTableName=false)
 	{
 		string s = "BilledHistoryGUID";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnItem(bool includeTableName=false)
 	{
 		string s = "Item";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnItemCost(bool includeTableName=false)
 	{
 		string s = "ItemCost";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnTotalQuantity(bool includeTableName=false)
 	{
 		string s = "TotalQuantity";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnBillingAccountGUID(bool includeTableName=false)
 	{
 		string s = "BillingAccountGUID";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnSubscriberGUID(bool includeTableName=false)
 	{
 		string s = "SubscriberGUID";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnBillFromDate(bool includeTableName=false)
 	{
 		string s = "Bill_From_Date";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 	public string FnBillToDate(bool includeTableName=false)
 	{
 		string s = "Bill_To_Date";
 		if(includeTableName)
-			s = ""+"PortalTCORecurChargeSummary"+"."+s;
+			s = ""+"PortalTCORecurringChargeSummary"+"."+s;
 		return s;
 	}
 }
@@ -97,8 +97,8 @@ public class SchemaName {
 ///No description for table/view PortalTCORecurChargeSummary([PortalTCORecurChargeSummary])
 ///</summary>
 [Serializable]
-[TableOrView("PortalTCORecurChargeSummary")]
-[TableName("PortalTCORecurChargeSummary")]
+[TableOrView("PortalTCORecurringChargeSummary")]
+[TableName("PortalTCORecurringChargeSummary")]
 [ExplicitColumns]
 public class DTOBasic: IDTOBase {
 	/// <summary>

@@ -21,7 +21,7 @@ namespace Unique.DTO.View.ScheduledSwitchRequest
         /// Must match SchemaName.TableOrViewName() and the TableOrView and TableName attribute
         /// arguments on DTOBasic. Each of those holds its own literal.
         /// </summary>
-        public const string TableOrViewName = "ScheduledSwitchRequest";
+        public const string TableOrViewName = "SetMainScheduledSwitchRequest";
 
         /// <summary>
         /// SetMainGUID, uniqueidentifier, Not Null
@@ -69,11 +69,11 @@ namespace Unique.DTO.View.ScheduledSwitchRequest
         /// <summary>
         /// Not included the schema name, NOT inlcuded the database name.
         /// </summary>
-        public string TableOrViewName() { return "ScheduledSwitchRequest"; }
+        public string TableOrViewName() { return "SetMainScheduledSwitchRequest"; }
 
         /// <summary>
         /// Returns the bare column name, or with includeTableName true the view-prefixed name
-        /// without quoting. FnSetMainGUID(true) gives "ScheduledSwitchRequest.SetMainGUID".
+        /// without quoting. FnSetMainGUID(true) gives "SetMainScheduledSwitchRequest.SetMainGUID".
         /// </summary>
         public string FnSetMainGUID(bool includeTableName = false)
         {
@@ -145,8 +145,8 @@ namespace Unique.DTO.View.ScheduledSwitchRequest
     /// This is the basic DTO, includes all information
     /// </summary>
     [Serializable]
-    [TableOrView("ScheduledSwitchRequest")]
-    [TableName("ScheduledSwitchRequest")]
+    [TableOrView("SetMainScheduledSwitchRequest")]
+    [TableName("SetMainScheduledSwitchRequest")]
     [ExplicitColumns]
     public class DTOBasic : IDTOBase
     {

@@ -12,7 +12,7 @@ namespace Unique.DTO.View.SwitchConnectionList
     /// </summary>
     public class SchemaDef
     {
-      public const string TableOrViewName = "SwitchConnectionList";
+      public const string TableOrViewName = "SwitchConnectionView";
       public const string FdSwitchGUID = "SwitchGUID";
       public const string FdConnectionKeyGUID = "ConnectionKeyGUID";
       public const string FdSwitchComputerName = "Switch_Computer_Name";
@@ -24,7 +24,7 @@ namespace Unique.DTO.View.SwitchConnectionList
    
    /// <summary>
    /// Fn methods give the bare column name, or the view-qualified name when includeTableName is
-   /// true. For example, FnIPPort(true) gives "SwitchConnectionList.IP_Port".
+   /// true. For example, FnIPPort(true) gives "SwitchConnectionView.IP_Port".
    /// </summary>
    public class SchemaName
    {
@@ -33,7 +33,7 @@ namespace Unique.DTO.View.SwitchConnectionList
       /// </summary>
       public string TableOrViewName()
       {
-         return "SwitchConnectionList";
+         return "SwitchConnectionView";
       }
       public string FnSwitchGUID(bool includeTableName = false)
       {

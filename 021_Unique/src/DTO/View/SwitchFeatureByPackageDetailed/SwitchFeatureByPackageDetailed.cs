@@ -13,7 +13,7 @@ namespace Unique.DTO.View.SwitchFeatureByPackageDetailed
     /// </summary>
     public class SchemaDef
     {
-      public const string TableOrViewName = "SwitchFeatureByPackageDetailed";
+      public const string TableOrViewName = "SwitchFeaturesByPackageDetailed";
       public const string FdGUID = "GUID";
       public const string FdFeaturePkgGUID = "FeaturePkgGUID";
       public const string FdFeatureName = "Feature_Name";
@@ -27,9 +27,9 @@ namespace Unique.DTO.View.SwitchFeatureByPackageDetailed
    }
    
    /// <summary>
-   /// Returns bare names, or names prefixed with "SwitchFeatureByPackageDetailed." when
+   /// Returns bare names, or names prefixed with "SwitchFeaturesByPackageDetailed." when
    /// includeTableName is true. For example, FnFeaturePkgGUID(true) gives
-   /// "SwitchFeatureByPackageDetailed.FeaturePkgGUID".
+   /// "SwitchFeaturesByPackageDetailed.FeaturePkgGUID".
    /// </summary>
    public class SchemaName
    {
@@ -38,7 +38,7 @@ namespace Unique.DTO.View.SwitchFeatureByPackageDetailed
       /// </summary>
       public string TableOrViewName()
       {
-         return "SwitchFeatureByPackageDetailed";
+         return "SwitchFeaturesByPackageDetailed";
       }
       public string FnGUID(bool includeTableName = false)
       {

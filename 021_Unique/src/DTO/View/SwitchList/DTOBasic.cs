@@ -10,8 +10,8 @@ namespace Unique.DTO.View.SwitchList
   /// attribute, and the two attributes on each property must agree.
   /// </summary>
   [Serializable]
-  [TableOrView("SwitchList")]
-  [TableName("SwitchList")]
+  [TableOrView("SwitchView")]
+  [TableName("SwitchView")]
   [ExplicitColumns]
   public class DTOBasic : IDTOBase, GUIDField
   {

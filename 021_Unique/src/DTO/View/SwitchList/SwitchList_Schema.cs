@@ -6,7 +6,7 @@ namespace Unique.DTO.View.SwitchList
   /// </summary>
   public class SchemaDef
   {
-    public const string TableOrViewName = "SwitchList";
+    public const string TableOrViewName = "SwitchView";
     public const string FdGUID = "GUID";
     public const string FdSwitchName = "Switch_Name";
     public const string FdCacheBehaviorforAPI = "Cache_Behavior_for_API";
@@ -37,7 +37,7 @@ namespace Unique.DTO.View.SwitchList
     }
 
     /// <summary>
-    /// With includeTableName true this yields "SwitchList.GUID", otherwise "GUID". Qualify the name
+    /// With includeTableName true this yields "SwitchView.GUID", otherwise "GUID". Qualify the name
     /// when joining the hunt group views or site lists, which also have a GUID column and would
     /// make a bare name ambiguous.
     /// </summary>

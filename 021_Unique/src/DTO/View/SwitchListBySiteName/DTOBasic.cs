@@ -11,8 +11,8 @@ namespace Unique.DTO.View.SwitchListBySiteName
   /// attributes must name the same column.
   /// </summary>
   [Serializable]
-  [TableOrView("SwitchListBySiteName")]
-  [TableName("SwitchListBySiteName")]
+  [TableOrView("SwitchSiteNameView")]
+  [TableName("SwitchSiteNameView")]
   [ExplicitColumns]
   public class DTOBasic : IDTOBase, GUIDField
   {

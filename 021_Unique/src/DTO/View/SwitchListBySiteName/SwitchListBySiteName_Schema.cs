@@ -7,7 +7,7 @@ namespace Unique.DTO.View.SwitchListBySiteName
   /// </summary>
   public class SchemaDef
   {
-    public const string TableOrViewName = "SwitchListBySiteName";
+    public const string TableOrViewName = "SwitchSiteNameView";
     public const string FdSiteGUID = "SiteGUID";
     public const string FdSite = "Site";
     public const string FdGUID = "GUID";
@@ -45,7 +45,7 @@ namespace Unique.DTO.View.SwitchListBySiteName
     }
 
     /// <summary>
-    /// With includeTableName true this returns "SwitchListBySiteName.SiteGUID", otherwise
+    /// With includeTableName true this returns "SwitchSiteNameView.SiteGUID", otherwise
     /// "SiteGUID". The qualified form is needed when a join brings in another source with the same
     /// column name.
     /// </summary>

@@ -38,7 +38,7 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 		/// needs those callers rebuilt. Keep each value equal to the view alias and the matching
 		/// Column attribute.
 		/// </summary>
-		public const string TableOrViewName = "WorkOrderLastComponentActivity";
+		public const string TableOrViewName = "WorkOrderLastComponentActivityDate";
 
 		public const string FdOrderGUID = "OrderGUID";
 
@@ -60,7 +60,7 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
 		{
 
-			return @"WorkOrderLastComponentActivity";
+			return @"WorkOrderLastComponentActivityDate";
 
 		}
 
@@ -74,7 +74,7 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
 			{
 
-				str = @"WorkOrderLastComponentActivity.OrderGUID";
+				str = @"WorkOrderLastComponentActivityDate.OrderGUID";
 
 			}
 
@@ -96,7 +96,7 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
 			{
 
-				str = @"WorkOrderLastComponentActivity.RecordGUID";
+				str = @"WorkOrderLastComponentActivityDate.RecordGUID";
 
 			}
 
@@ -118,7 +118,7 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
 			{
 
-				str = @"WorkOrderLastComponentActivity.Last_Activity";
+				str = @"WorkOrderLastComponentActivityDate.Last_Activity";
 
 			}
 
@@ -138,9 +138,9 @@ namespace Unique.DTO.View.WorkOrderLastComponentActivity
 
     [Serializable]
 
-	[TableOrViewAttribute("WorkOrderLastComponentActivity")]
+	[TableOrViewAttribute("WorkOrderLastComponentActivityDate")]
 
-    [TableName("WorkOrderLastComponentActivity")]
+    [TableName("WorkOrderLastComponentActivityDate")]
 
     [ExplicitColumns]
 

@@ -13,7 +13,7 @@ namespace Unique.DTO.View.WorkPackageRMApprovalDetailLst
     /// </summary>
     public class SchemaDef
     {
-        public const string TableOrViewName = "WorkPackageRMApprovalDetailLst";
+        public const string TableOrViewName = "WorkPackageRMApprovalDetailList";
         public const string FdWorkPackageGUID = "WorkPackageGUID";
         public const string FdGUID = "GUID";
         public const string FdWorkOrderProjectGUID = "WorkOrderProjectGUID";
@@ -26,26 +26,26 @@ namespace Unique.DTO.View.WorkPackageRMApprovalDetailLst
 
     /// <summary>
     /// Builds the same names at runtime, bare by default or prefixed with the view name. For
-    /// example, FnReviewDate(true) gives "WorkPackageRMApprovalDetailLst.Review_Date". The strings
+    /// example, FnReviewDate(true) gives "WorkPackageRMApprovalDetailList.Review_Date". The strings
     /// repeat SchemaDef rather than reading it, so a rename needs both edits.
     /// </summary>
     public class SchemaName
     {
-        public string TableOrViewName() => "WorkPackageRMApprovalDetailLst";
+        public string TableOrViewName() => "WorkPackageRMApprovalDetailList";
         public string FnWorkPackageGUID(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.WorkPackageGUID" : "WorkPackageGUID";
+            includeTableName ? "WorkPackageRMApprovalDetailList.WorkPackageGUID" : "WorkPackageGUID";
         public string FnGUID(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.GUID" : "GUID";
+            includeTableName ? "WorkPackageRMApprovalDetailList.GUID" : "GUID";
         public string FnWorkOrderProjectGUID(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.WorkOrderProjectGUID" : "WorkOrderProjectGUID";
+            includeTableName ? "WorkPackageRMApprovalDetailList.WorkOrderProjectGUID" : "WorkOrderProjectGUID";
         public string FnResourceManagerGUID(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.ResourceManagerGUID" : "ResourceManagerGUID";
+            includeTableName ? "WorkPackageRMApprovalDetailList.ResourceManagerGUID" : "ResourceManagerGUID";
         public string FnReviewDate(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.Review_Date" : "Review_Date";
+            includeTableName ? "WorkPackageRMApprovalDetailList.Review_Date" : "Review_Date";
         public string FnApprovalStatus(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.Approval_Status" : "Approval_Status";
+            includeTableName ? "WorkPackageRMApprovalDetailList.Approval_Status" : "Approval_Status";
         public string FnNotes(bool includeTableName = false) =>
-            includeTableName ? "WorkPackageRMApprovalDetailLst.Notes" : "Notes";
+            includeTableName ? "WorkPackageRMApprovalDetailList.Notes" : "Notes";
     }
 
 

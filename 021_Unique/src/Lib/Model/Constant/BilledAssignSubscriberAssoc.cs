@@ -2,7 +2,7 @@ namespace Unique.Lib.Model.Constant
 {
     public static class BilledAssignSubscriberAssoc
      {
-         public const string TableName = "BilledAssignSubscriberAssoc";
+         public const string TableName = "BilledAssignmentSubscriberAssoc";
     
          /// <summary>
          /// Class and table start with BilledAssign, not BilledAssignment, but the first column is

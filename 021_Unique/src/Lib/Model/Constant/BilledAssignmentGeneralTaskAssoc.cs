@@ -2,7 +2,7 @@ namespace Unique.Lib.Model.Constant
 {
     public static class BilledAssignmentGeneralTaskAssoc
      {
-         public const string TableName = "BilledAssignmentGeneralTaskAssoc";
+         public const string TableName = "BilledAssignment_IU_General_Task_Main";
     
          /// <summary>
          /// Two GUID columns, with BilledAssignmentGUID first, as in every Assoc class here.

@@ -5,7 +5,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class BilledAssnItemLastRunDate
     {
-        public const string TableName = "BilledAssnItemLastRunDate";
+        public const string TableName = "BilledAssignmentItemLastRunDate";
 
         public static class Field
         {

@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class BillingAccountCallTypeReimbursableAssoc
     {
-        public const string TableName = "BillingAccountCallTypeReimbursableAssoc";
+        public const string TableName = "BillingAccountCallTypeAssoc";
 
         public static class Field
         {

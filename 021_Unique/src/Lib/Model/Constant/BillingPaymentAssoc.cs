@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class BillingPaymentAssoc
     {
-        public const string TableName = "BillingPaymentAssoc";
+        public const string TableName = "BillingPaymenetAssoc";
         /// <summary>
         /// The readonly keyword fixes only the array reference, not its elements. Any caller that
         /// overwrites an element changes the column list for every later user, so treat the array

@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.Constant
         /// As a const, this value is copied into every assembly that reads it, so those assemblies
         /// need rebuilding before they see a change.
         /// </summary>
-        public const string TableName = "BulkImportProjectWorkOrderDefault";
+        public const string TableName = "tblBulkImportProjectWorkOrderDefault";
         /// <summary>
         /// The 53 column names, in the same order as the Field constants below. readonly fixes only
         /// the array reference: an element reassigned anywhere is seen by every later reader of

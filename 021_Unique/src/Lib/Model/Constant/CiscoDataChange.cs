@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
    {
 		#region Table Name
 
-		public const string TableName = "CiscoDataChange";
+		public const string TableName = "Cisco_Data_Change";
 
 		#endregion
 		#region Fields

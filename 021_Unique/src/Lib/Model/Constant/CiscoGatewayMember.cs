@@ -9,7 +9,7 @@ namespace Unique.Lib.Model.Constant
         /// A const value is copied into every assembly that reads it, so renaming the table means
         /// rebuilding those assemblies.
         /// </summary>
-        public const string TableName = "CiscoGatewayMember";
+        public const string TableName = "Cisco_Gateway_Member";
         /// <summary>
         /// Callers share this one array instance, and readonly does not stop element writes, so
         /// callers must not write into it.

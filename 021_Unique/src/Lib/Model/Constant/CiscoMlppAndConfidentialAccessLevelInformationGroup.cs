@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class CiscoMlppAndConfidentialAccessLevelInformationGroup
     {
-        public const string TableName = "CiscoMlppAndConfidentialAccessLevelInformationGroup";
+        public const string TableName = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group";
         public static readonly string[] Fields = new string[] { "GUID", "CiscoPhoneGuid", "MlppDomainGuid", "MlppIndicationGuid", "MlppPreemptionGuid", "Confidential_Access_Mode", "ConfidentialAccessLevelGuid" };
         public static class Field
         {

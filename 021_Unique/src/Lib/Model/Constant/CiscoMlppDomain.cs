@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class CiscoMlppDomain
     {
-        public const string TableName = "CiscoMlppDomain";
+        public const string TableName = "Cisco_MLPP_Domain";
         public static readonly string[] Fields = new string[] { "GUID", "SwitchGUID", "MLPP_Domain" };
         public static class Field
         {

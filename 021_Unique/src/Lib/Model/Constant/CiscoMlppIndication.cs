@@ -5,7 +5,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class CiscoMlppIndication
     {
-        public const string TableName = "CiscoMlppIndication";
+        public const string TableName = "Cisco_MLPP_Indication";
         public static readonly string[] Fields = new string[] { "GUID", "SwitchGUID", "MLPP_Indication" };
         public static class Field
         {

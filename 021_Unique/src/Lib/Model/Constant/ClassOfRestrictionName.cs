@@ -5,7 +5,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class ClassOfRestrictionName
     {
-        public const string TableName = "ClassOfRestrictionName";
+        public const string TableName = "Class_Of_Restriction_Name";
         public static readonly string[] Fields = new string[] { "GUID", "Class_Of_Restriction_Name" };
         public static class Field
         {

@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
 	/// </summary>
 	public static class ConfigurationPackageRelatedService
 	{
-		public const string TableName = "ConfigurationPackageRelatedServices";
+		public const string TableName = "SchemaPortalConfigurationPackageRelatedServices";
 
 		public static readonly string[] Fields = new string[] { "GUID", "PackageGUID", "Sort_Position", "Package_Name", "Vendor_Name", "Equipment_Or_Service_Type", "Equipment_or_Service_Name", "Part_Name", "Recurring_Cost", "ES_Misc_1", "ES_Misc_2", "ES_Misc_3", "ES_Misc_4", "ES_Misc_5" };
 

@@ -83,7 +83,7 @@ namespace Unique.Lib.Model.Constant
 	#region [ Table::ActionKeyDefinition ]
 	public static class ActionKeyDefinition
 	{
-		public const string TableName = "ActionKeyDefinition";
+		public const string TableName = "System_Action_Key_Definition";
 		public static readonly string[] Fields = new string[] { "GUID", "Action_Key", "Action_Name" };
 
 		public static class Field
@@ -133,7 +133,7 @@ namespace Unique.Lib.Model.Constant
 	#region [ Table::Address_Main ]
 	public static class Address_Main
 	{
-		public const string TableName = "Address_Main";
+		public const string TableName = "Address";
 		/// <summary>
 		/// This array has 9 entries. Address_Type has the same name as the column in AddressType.
 		/// </summary>

@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class EquipmentServicePricingHistory
     {
-        public const string TableName = @"EquipmentServicePricingHistory";
+        public const string TableName = @"Equipment_Service_Pricing_History";
         /// <summary>
         /// Same order as the Field constants below. Add new columns to both.
         /// </summary>

@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class EquipmentServiceSetTypeAssoc
     {
-        public const string TableName = @"EquipmentServiceSetTypeAssoc";
+        public const string TableName = @"Equipment_Service_Set_Type_Assoc";
         public static readonly string[] Fields = new string[] { "SetTypeGUID", "BillableCostGUID" };
 
         public static class Field

@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class EquipmentServiceType
     {
-        public const string TableName = @"EquipmentServiceType";
+        public const string TableName = @"Equipment_Service_Type";
         /// <summary>
         /// Same order as the Field constants below. Add new columns to both lists.
         /// </summary>

@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class GeneralTaskMain
     {
-        public const string TableName = "GeneralTaskMain";
+        public const string TableName = "General_Task_Main";
 
         /// <summary>
         /// GeneralTaskSimpleList repeats these 22 names in this exact order after its own eight.

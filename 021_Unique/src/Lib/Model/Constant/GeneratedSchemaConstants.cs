@@ -93,7 +93,7 @@ namespace Unique.Lib.Model.Constant
 
 	public static class SwitchLineClassCode
 	{
-		public const string TableName = "SwitchLineClassCode";
+		public const string TableName = "Switch_Line_Class_Code";
 
 		public readonly static string[] Fields = { "GUID", "SwitchGUID", "Line_Class_Code", "ClassOfServiceGUID", "ClassOfRestrictionGUID", "Set_Name" };
 
@@ -111,7 +111,7 @@ namespace Unique.Lib.Model.Constant
 
 	public static class SwitchList
 	{
-		public const string TableName = "SwitchList";
+		public const string TableName = "SwitchView";
 
 		/// <summary>
 		/// These column names recur in SwitchListBySite and SwitchListBySiteName, but each class
@@ -171,7 +171,7 @@ namespace Unique.Lib.Model.Constant
 
 	public static class SwitchListBySiteName
 	{
-		public const string TableName = "SwitchListBySiteName";
+		public const string TableName = "SwitchSiteNameView";
 
 		/// <summary>
 		/// The column order differs from SwitchList and SwitchListBySite because Manufacturer and
@@ -323,7 +323,7 @@ namespace Unique.Lib.Model.Constant
 		/// Always build statements from TableName, never from the class name, or they will name a
 		/// table that is not this one.
 		/// </summary>
-		public const string TableName = "SwitchReports";
+		public const string TableName = "Switch Reports";
 
 		public readonly static string[] Fields = { "GUID", "SwitchGUID", "Report_Name", "Report_Date", "Report_Data", "Report_Data_Size" };
 
@@ -814,7 +814,7 @@ namespace Unique.Lib.Model.Constant
 	/// </summary>
 	public static class SwitchScrptWrkFloAssocCanclFld
 	{
-		public const string TableName = "SwitchScrptWrkFloAssocCanclFld";
+		public const string TableName = "SwitchScriptWorkFlowAssociationCancelFld";
 
 		public readonly static string[] Fields = { "CancelScriptWorkFlowGUID", "Script_Parameter_SortPosition", "CAIRS_Table_Name", "CAIRS_Field_Name" };
 
@@ -868,7 +868,7 @@ namespace Unique.Lib.Model.Constant
 
 	public static class SwitchSiteAssoc
 	{
-		public const string TableName = "SwitchSiteAssoc";
+		public const string TableName = "SwitchSiteAssociation";
 
 		public readonly static string[] Fields = { "GUID", "SiteGUID", "SwitchGUID" };
 

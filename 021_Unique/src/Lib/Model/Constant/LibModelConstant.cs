@@ -543,7 +543,7 @@ public static class Field
 /// </summary>
 public static class WorkPackageRMApprovalDetailLst
 {
-    public const string TableName = "WorkPackageRMApprovalDetailLst";
+    public const string TableName = "WorkPackageRMApprovalDetailList";
     public static readonly string[] Fields = new string[] {
          "WorkPackageGUID"
         ,"GUID"

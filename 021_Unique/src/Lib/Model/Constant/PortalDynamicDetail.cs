@@ -7,7 +7,7 @@ namespace Unique.Lib.Model.Constant;
 /// </summary>
 public static class PortalDynamicDetail
 {
-    public const string TableName = "PortalDynamicDetail";
+    public const string TableName = "SchemaPortalDynamicDetail";
     /// <summary>
     /// 27 entries in column order, with Vendor_Miscellaneous_1 to _10 at indexes 10 to 19. A column
     /// added to Field but not here is left out of anything built from this array.

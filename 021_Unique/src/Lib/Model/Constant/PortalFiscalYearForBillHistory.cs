@@ -5,7 +5,7 @@ namespace Unique.Lib.Model.Constant;
 /// </summary>
 public static class PortalFiscalYearForBillHistory
 {
-	public const string TableName = "PortalFiscalYearForBillHistory";
+	public const string TableName = "PortalFiscalYearForBilledHistory";
 	public static readonly string[] Fields =
 	{
 		Field.Fiscal_Year,

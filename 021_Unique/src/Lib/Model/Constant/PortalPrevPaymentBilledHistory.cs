@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant;
 /// </summary>
 public static class PortalPrevPaymentBilledHistory
 {
-	public const string TableName = "PortalPrevPaymentBilledHistory";
+	public const string TableName = "PortalPrevPaymentsBilledHistory";
 	public static readonly string[] Fields =
 	{
 		Field.BillingAccountGUID,

@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant;
 /// </summary>
 public static class PortalTCORecurChargeSummary
 {
-	public const string TableName = "PortalTCORecurChargeSummary";
+	public const string TableName = "PortalTCORecurringChargeSummary";
 	public static readonly string[] Fields =
 	{
 		Field.BilledHistoryGUID,

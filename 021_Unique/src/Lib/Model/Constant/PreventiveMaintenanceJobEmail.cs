@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class PreventiveMaintenanceJobEmail
     {
-        public const string TableName = "PreventiveMaintenanceJobEmail";
+        public const string TableName = "tblPreventiveMaintenanceJobEmail";
 
         /// <summary>
         /// Eleven names. The five misc columns carry the full Preventive_Maintenance_Job_Email

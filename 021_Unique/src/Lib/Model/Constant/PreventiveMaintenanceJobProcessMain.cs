@@ -4,7 +4,7 @@ namespace Unique.Lib.Model.Constant {
     /// and the schedule row through their GUIDs.
     /// </summary>
     public static class PreventiveMaintenanceJobProcessMain {
-        public const string TableName = "PreventiveMaintenanceJobProcessMain";
+        public const string TableName = "tblPreventiveMaintenanceJobProcessMain";
 
         /// <summary>
         /// Five names, in the same order as Field below.

@@ -4,7 +4,7 @@ namespace Unique.Lib.Model.Constant {
     /// PreventiveMaintenanceJobProcessMain refer back to them by GUID.
     /// </summary>
     public static class PreventiveMaintenanceJobSchedule {
-        public const string TableName = "PreventiveMaintenanceJobSchedule";
+        public const string TableName = "tblPreventiveMaintenanceJobSchedule";
 
         /// <summary>
         /// Ten names. Scheduled_Week_of_Month, Recurrence_Skip_Count and End_By_Date exist here but

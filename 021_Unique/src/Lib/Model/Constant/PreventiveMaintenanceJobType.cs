@@ -4,7 +4,7 @@ namespace Unique.Lib.Model.Constant {
     /// PreventiveMaintenanceJobTypeGUID.
     /// </summary>
     public static class PreventiveMaintenanceJobType {
-        public const string TableName = "PreventiveMaintenanceJobType";
+        public const string TableName = "PM_Job_Type";
 
         public static readonly string[] Fields = {
             "GUID", "Preventive_Maintenance_Job_Type"

@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.Constant
 		/// <summary>
 		/// The Table Name.
 		/// </summary>
-		public const string TableName = "ProfileSwitchAssoc";
+		public const string TableName = "Profile_Switch_Associations";
 	
 		/// <summary>
 		/// A list of all field names.

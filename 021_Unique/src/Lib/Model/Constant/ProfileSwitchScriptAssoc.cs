@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.Constant
 		/// <summary>
 		/// The Table Name.
 		/// </summary>
-		public const string TableName = "ProfileSwitchScriptAssoc";
+		public const string TableName = "Profile_Switch_Script_Association";
 	
 		/// <summary>
 		/// A list of all field names.

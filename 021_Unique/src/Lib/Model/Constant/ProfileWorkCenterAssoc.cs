@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.Constant
 		/// <summary>
 		/// The Table Name.
 		/// </summary>
-		public const string TableName = "ProfileWorkCenterAssoc";
+		public const string TableName = "Profile_Work_Center_Association";
 	
 		/// <summary>
 		/// A list of all field names.

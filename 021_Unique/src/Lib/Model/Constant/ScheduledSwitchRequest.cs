@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.Constant
 		/// <summary>
 		/// The Table Name.
 		/// </summary>
-		public const string TableName = "ScheduledSwitchRequest";
+		public const string TableName = "SetMainScheduledSwitchRequest";
 	
 		/// <summary>
 		/// A list of all field names.

@@ -493,7 +493,7 @@ namespace Unique.Lib.Model.Constant
     }
     public static class StandardSetTemplateCiscoCtiPhone
     {
-        public const String TableName = "StandardSetTemplateCiscoCtiPhone";
+        public const String TableName = "Standard_Set_Template_Cisco_CTI_Phone";
         /// <summary>
         /// Both CTI_Miscellaneous_* and CUCM_Miscellaneous_* in StandardSetTemplateCiscoPhone run 1
         /// to 5. The prefixes differ, so a column name built for one table does not match the

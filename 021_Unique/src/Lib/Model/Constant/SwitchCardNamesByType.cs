@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchCardNamesByType table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchCardNamesByType";
+      public const String TableName = "Switch Cards";
 
       /// <summary>
       /// An array of field names for the SwitchCardNamesByType table.

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchClassOfRestriction table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchClassOfRestriction";
+      public const String TableName = "Switch_Class_Of_Restriction";
 
       /// <summary>
       /// An array of field names for the SwitchClassOfRestriction table.

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchConnectionKeyDefinition table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchConnectionKeyDefinition";
+      public const String TableName = "Switch Connection Key";
 
       /// <summary>
       /// An array of field names for the SwitchConnectionKeyDefinition table.

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchConnectionList table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchConnectionList";
+      public const String TableName = "SwitchConnectionView";
 
       /// <summary>
       /// An array of field names for the SwitchConnectionList table.

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchFeatureByPackageDetailed table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchFeatureByPackageDetailed";
+      public const String TableName = "SwitchFeaturesByPackageDetailed";
 
       /// <summary>
       /// An array of field names for the SwitchFeatureByPackageDetailed table.

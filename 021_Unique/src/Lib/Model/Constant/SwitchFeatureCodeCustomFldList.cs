@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchFeatureCodeCustomFldList table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchFeatureCodeCustomFldList";
+      public const String TableName = "SwitchFeatureCodeCustomFieldList";
 
       /// <summary>
       /// An array of field names for the SwitchFeatureCodeCustomFldList table.

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchFeaturePackageAssoc table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchFeaturePackageAssoc";
+      public const String TableName = "SwitchFeaturePackageAssociation";
 
       /// <summary>
       /// An array of field names for the SwitchFeaturePackageAssoc table.

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchFeatureSoftwareAssoc table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchFeatureSoftwareAssoc";
+      public const String TableName = "SwitchFeatureSoftwareAssociation";
 
       /// <summary>
       /// An array of field names for the SwitchFeatureSoftwareAssoc table.

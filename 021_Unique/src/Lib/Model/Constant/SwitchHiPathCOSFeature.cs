@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
       /// <summary>
       /// The name of the SwitchHiPathCOSFeature table. In general this should not be neccesary when using LinqToSQL.
       /// </summary>
-      public const String TableName = "SwitchHiPathCOSFeature";
+      public const String TableName = "Switch HiPath COS Feature";
 
       /// <summary>
       /// An array of field names for the SwitchHiPathCOSFeature table.

@@ -303,7 +303,7 @@ namespace Unique.Lib.Model.Constant
 
 	public static class WorkFlowTemplateDataComponent
 	{
-		public const string TableName = "WorkFlowTemplateDataComponents";
+		public const string TableName = "WorkOrdersWorkFlowTemplateDataComponents";
 		/// <summary>
 		/// Ordering uses Sort_Order with an underscore. The dropdown value tables spell it
 		/// SortOrder.

@@ -4,7 +4,7 @@ namespace Unique.Lib.Model.Constant
     public static class SystemAppointmentSchedule
     {
         /// <summary>Database table name</summary>
-        public const string TableName = "SystemAppointmentSchedule";
+        public const string TableName = "SystemAppointmentScheduleOld";
 
         /// <summary>Collection of field names</summary>
         public readonly static string[] Fields = new string[]

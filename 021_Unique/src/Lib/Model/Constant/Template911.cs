@@ -2,7 +2,7 @@ namespace Unique.Lib.Model.Constant
 {
 	public static class Template911
 	{
-		public const string TableName = "Template911";
+		public const string TableName = "Interface911";
 		/// <summary>
 		/// This spans several source lines but is one array. Its order follows the Field
 		/// declarations below, so a new name belongs at the matching position in both places.
@@ -43,7 +43,7 @@ namespace Unique.Lib.Model.Constant
 
 	public static class Template911_ColumnMapping
 	{
-		public const string TableName = "Template911_ColumnMapping";
+		public const string TableName = "Interface911_ColumnMapping";
 		public static readonly string[] Fields = new[] { Field.Guid, Field.Interface911GUID, Field.Index_911, Field.Table_Name, Field.Field_Name, Field.Set_Value, Field.Cisco_Source_Name, Field.Cisco_Field_Name,
 			Field.AS5300_Source_Name, Field.AS5300_Field_Name, Field.CALTETIX_Source_Name, Field.CALTETIX_Field_Name };
 		public static class Field
@@ -77,7 +77,7 @@ namespace Unique.Lib.Model.Constant
 		/// <summary>
 		/// The table name is plural, "Template911_DialPlans", while the class is singular.
 		/// </summary>
-		public const string TableName = "Template911_DialPlans";
+		public const string TableName = "Interface911_DialPlans";
 		public static readonly string[] Fields = new[] { Field.GUID, Field.Interface911GUID, Field.NumberPlanMainGUID };
 		public static class Field
 		{

@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class VendorMediaImportTemplate
     {
-        public const string TableName = "VendorMediaImportTemplate";
+        public const string TableName = "Vendor_Media_Import_Templates";
 
         /// <summary>
         /// Disabled also appears in VendorMediaImportProjectGroupList. The two are separate

@@ -6,7 +6,7 @@ namespace Unique.Lib.Model.Constant
     /// </summary>
     public static class WorkOrderLastComponentActivity
     {
-        public const string TableName = "WorkOrderLastComponentActivity";
+        public const string TableName = "WorkOrderLastComponentActivityDate";
         public static readonly string[] Fields = new[] { "OrderGUID", "RecordGUID", "Last_Activity" };
 
         public static class Field

@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.Constant
 		/// <summary>
 		/// This is a const, compiled into callers, which must be rebuilt to see a change.
 		/// </summary>
-		public const string TableName = "WorkOrderMain";
+		public const string TableName = "Work_Order_Main";
 		
 		/// <summary>
 		/// There are 57 entries: 26 named columns, then Order_Trouble_Misc_1 to _30, then

@@ -937,7 +937,7 @@ namespace Unique.Lib.Model.Display
     /// MenuKey.
     /// </summary>
     [Serializable]
-    [TableName("MenuCustomization")]
+    [TableName("System_Menu_Customization")]
     [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

@@ -9,7 +9,7 @@ namespace Unique.Lib.Model.Display
 	/// property renames its column.
 	/// </summary>
 	[Serializable]
-	[TableName("StandardSetTemplateCiscoCtiPhone"), PrimaryKey("GUID", AutoIncrement = false), ExplicitColumns, DisplayModel]
+	[TableName("Standard_Set_Template_Cisco_CTI_Phone"), PrimaryKey("GUID", AutoIncrement = false), ExplicitColumns, DisplayModel]
 	public class StandardSetTemplateCiscoCtiPhone : CairsDBRecord<StandardSetTemplateCiscoCtiPhone>
 	{
 		/// <summary>

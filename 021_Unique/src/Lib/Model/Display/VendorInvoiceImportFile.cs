@@ -48,7 +48,7 @@ using Unique.Lib.NPoco;
 			/// <summary>
 			/// The template key is nullable, so a file may have no import template.
 			/// </summary>
-			[ForeignKey(SourceColumn = "VendorMediaImportTemplateGUID", TargetTable = "VendorMediaImportTemplate", TargetColumn = "GUID")]
+			[ForeignKey(SourceColumn = "VendorMediaImportTemplateGUID", TargetTable = "Vendor_Media_Import_Templates", TargetColumn = "GUID")]
 			[Ignore]
 			public VendorMediaImportTemplate VendorMediaImportTemplateRecord { get; set; }
 			public VendorInvoiceImportFile() {

@@ -16,7 +16,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Children are UserActivityLog rows whose ActionGUID equals this row's GUID. Ignore keeps
         /// the collection out of column mapping.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "UserActivityLog", TargetColumn = "ActionGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "User_Activity_Log", TargetColumn = "ActionGUID")]
         [Ignore]
         public IEnumerable<UserActivityLog> UserActivityLogRecords { get; set; }
     }

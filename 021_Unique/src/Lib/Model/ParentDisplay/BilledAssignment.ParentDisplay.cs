@@ -68,7 +68,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BilledAssignmentCustomerCodeAssoc> BilledAssignmentCustomerCodeAssocRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignmentGeneralTaskAssoc", TargetColumn = "BilledAssignmentGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignment_IU_General_Task_Main", TargetColumn = "BilledAssignmentGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BilledAssignmentGeneralTaskAssoc> BilledAssignmentGeneralTaskAssocRecords { get; set; }
 
@@ -128,7 +128,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.CustomerCodeBilledAssignmentAssoc> CustomerCodeBilledAssignmentAssocRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignSubscriberAssoc", TargetColumn = "BilledAssignmentGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignmentSubscriberAssoc", TargetColumn = "BilledAssignmentGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BilledAssignSubscriberAssoc> BilledAssignSubscriberAssocRecords { get; set; }
 

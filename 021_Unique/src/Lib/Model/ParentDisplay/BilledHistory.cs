@@ -96,7 +96,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Target column is BillingHistoryGUID, unlike the BilledHistoryGUID used everywhere else;
         /// it has to match that table's actual column name.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingPaymentAssoc"
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingPaymenetAssoc"
             , TargetColumn = "BillingHistoryGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingPaymentAssoc> BillingPaymentAssocRecords { get; set; }

@@ -113,7 +113,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.PreventiveMaintenanceJobAccountAssoc> PreventiveMaintenanceJobAccountAssocRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "AccountGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "AccountGUID")]
         [Ignore]
         public IEnumerable<WorkOrderMain> WorkOrderMainRecords { get; set; }
 
@@ -165,7 +165,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// BillingAccountFunding also links to BillingPaymentAssoc, by BillingAccountFundingGUID;
         /// this link reaches the same table by account.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingPaymentAssoc", TargetColumn = "BillingAccountGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingPaymenetAssoc", TargetColumn = "BillingAccountGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingPaymentAssoc> BillingPaymentAssocRecords { get; set; }
 
@@ -189,7 +189,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingAccountAdjustment> BillingAccountAdjustmentRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountCallTypeReimbursableAssoc", TargetColumn = "BillingAccountGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountCallTypeAssoc", TargetColumn = "BillingAccountGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingAccountCallTypeReimbursableAssoc> BillingAccountCallTypeReimbursableAssocRecords { get; set; }
 

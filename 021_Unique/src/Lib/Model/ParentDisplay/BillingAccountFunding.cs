@@ -16,7 +16,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.FundingDocument> FundingDocumentRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingPaymentAssoc", TargetColumn = "BillingAccountFundingGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingPaymenetAssoc", TargetColumn = "BillingAccountFundingGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingPaymentAssoc> BillingPaymentAssocRecords { get; set; }
     }

@@ -62,7 +62,7 @@ public class BillingCustomerCode : Unique.Lib.Model.Display.BillingCustomerCode
 	/// The type is unqualified, so C# resolves it outward from this namespace rather than from the
 	/// Display namespace its neighbours use.
 	/// </summary>
-	[ForeignKey(TargetTable = "WorkOrderMain", SourceColumn = "GUID", TargetColumn = "CustomerCodeGUID")]
+	[ForeignKey(TargetTable = "Work_Order_Main", SourceColumn = "GUID", TargetColumn = "CustomerCodeGUID")]
 	[Ignore]
 	public IEnumerable<WorkOrderMain> WorkOrderMainRecords { get; set; }
 

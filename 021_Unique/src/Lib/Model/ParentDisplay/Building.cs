@@ -38,7 +38,7 @@ namespace Unique.Lib.Model.ParentDisplay
 				public IEnumerable<Unique.Lib.Model.Display.BulkImportWorkOrder> BulkImportWorkOrderRecords{get;set;}
 [ForeignKey(SourceColumn = "GUID", TargetTable = "CrossJack", TargetColumn = "BuildingGUID"),Ignore]
 				public IEnumerable<Unique.Lib.Model.Display.CrossJack> CrossJackRecords{get;set;}
-[ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "BuildingGUID"),Ignore]
+[ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "BuildingGUID"),Ignore]
 				public IEnumerable<WorkOrderMain> WorkOrderMainRecords{get;set;}
 /// <summary>
 /// This resolves to the ParentDisplay class shown here, so each location carries its own SetMain

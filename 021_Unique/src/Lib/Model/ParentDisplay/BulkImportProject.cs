@@ -34,7 +34,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [ForeignKey(SourceColumn = "GUID", TargetTable = "BulkImportProjectStandardSetDefault", TargetColumn = "BulkImportProjectGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BulkImportProjectStandardSetDefault> BulkImportProjectStandardSetDefaultRecords {get;set;}
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BulkImportProjectWorkOrderDefault", TargetColumn = "BulkImportProjectGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "tblBulkImportProjectWorkOrderDefault", TargetColumn = "BulkImportProjectGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BulkImportProjectWorkOrderDefault> BulkImportProjectWorkOrderDefaultRecords {get;set;}
         [ForeignKey(SourceColumn = "GUID", TargetTable = "BulkImportStandardDirectory", TargetColumn = "BulkImportProjectGUID")]

@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Column names are plain strings, so renaming ConfidentialAccessLevelGuid in the table is
         /// not caught at compile time.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppAndConfidentialAccessLevelInformationGroup", TargetColumn = "ConfidentialAccessLevelGuid")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group", TargetColumn = "ConfidentialAccessLevelGuid")]
         [Ignore]
         public IEnumerable<Display.CiscoMlppAndConfidentialAccessLevelInformationGroup> CiscoMlppAndConfidentialAccessLevelInformationGroupRecords { get; set; }
     }

@@ -7,7 +7,7 @@ namespace Unique.Lib.Model.ParentDisplay
     [DisplayModel]
     public class CiscoGateway : Display.CiscoGateway
     {
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoGatewayMember", TargetColumn = "CiscoGatewayGuid")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_Gateway_Member", TargetColumn = "CiscoGatewayGuid")]
         [Ignore]
         public IEnumerable<CiscoGatewayMember> CiscoGatewayMemberRecords { get; set; }
         /// <summary>

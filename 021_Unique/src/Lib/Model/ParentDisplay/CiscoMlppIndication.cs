@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Group rows whose MlppIndicationGuid equals this GUID. The same table also links
         /// preemption and access level.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppAndConfidentialAccessLevelInformationGroup", TargetColumn = "MlppIndicationGuid")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group", TargetColumn = "MlppIndicationGuid")]
         [Ignore]
         public IEnumerable<Display.CiscoMlppAndConfidentialAccessLevelInformationGroup> CiscoMlppAndConfidentialAccessLevelInformationGroupRecords { get; set; }
     }

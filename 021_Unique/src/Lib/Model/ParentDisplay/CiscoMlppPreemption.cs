@@ -10,7 +10,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// <summary>
         /// Same child table as the indication model, matched on MlppPreemptionGuid instead.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppAndConfidentialAccessLevelInformationGroup", TargetColumn = "MlppPreemptionGuid")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group", TargetColumn = "MlppPreemptionGuid")]
         [Ignore]
         public IEnumerable<Display.CiscoMlppAndConfidentialAccessLevelInformationGroup> CiscoMlppAndConfidentialAccessLevelInformationGroupRecords { get; set; }
     }

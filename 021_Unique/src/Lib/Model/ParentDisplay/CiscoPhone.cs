@@ -67,7 +67,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[Ignore]
 		public IEnumerable<WorkPackage> WorkPackageRecords { get; set; }
 
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppAndConfidentialAccessLevelInformationGroup", TargetColumn = "CiscoPhoneGuid")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_Mlpp_and_Confidential_Access_Level_Information_Group", TargetColumn = "CiscoPhoneGuid")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.CiscoMlppAndConfidentialAccessLevelInformationGroup> CiscoMlppAndConfidentialAccessLevelInformationGroupRecords { get; set; }
 

@@ -23,7 +23,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[Ignore]
 		public IEnumerable<DirectoryLineProperty> DirectoryLinePropertyRecords { get; set; }
 
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchClassOfRestriction", TargetColumn = "NameGuid")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Switch_Class_Of_Restriction", TargetColumn = "NameGuid")]
 		[Ignore]
 		public IEnumerable<SwitchClassOfRestriction> SwitchClassOfRestrictionRecords { get; set; }
 

@@ -141,7 +141,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// own links.
         /// </summary>
         [Ignore]
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "EquipmentServiceType", TargetColumn = "DefaultReportCategoryGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Equipment_Service_Type", TargetColumn = "DefaultReportCategoryGUID")]
         public IEnumerable<EquipmentServiceType> EquipmentServiceTypeRecords { get; set; }
     }
 
@@ -361,11 +361,11 @@ namespace Unique.Lib.Model.ParentDisplay
         public IEnumerable<EquipmentServiceItem> EquipmentServiceItemRecords { get; set; }
 
         [Ignore]
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "EquipmentServicePricingHistory", TargetColumn = "BillableCostGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Equipment_Service_Pricing_History", TargetColumn = "BillableCostGUID")]
         public IEnumerable<Unique.Lib.Model.Display.EquipmentServicePricingHistory> EquipmentServicePricingHistoryRecords { get; set; }
 
         [Ignore]
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "EquipmentServiceSetTypeAssoc", TargetColumn = "BillableCostGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Equipment_Service_Set_Type_Assoc", TargetColumn = "BillableCostGUID")]
         public IEnumerable<Unique.Lib.Model.Display.EquipmentServiceSetTypeAssoc> EquipmentServiceSetTypeAssocRecords { get; set; }
     }
 
@@ -427,7 +427,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// serves as the default billable cost type key there.
         /// </summary>
         [Ignore]
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "VendorMediaImportTemplate", TargetColumn = "DefaultBillableCostTypeGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Vendor_Media_Import_Templates", TargetColumn = "DefaultBillableCostTypeGUID")]
         public IEnumerable<VendorMediaImportTemplate> VendorMediaImportTemplateRecords { get; set; }
 
         [Ignore]

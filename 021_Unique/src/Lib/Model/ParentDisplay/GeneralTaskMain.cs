@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.ParentDisplay
     [DisplayModel]
     public class GeneralTaskMain : Display.GeneralTaskMain
     {
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignmentGeneralTaskAssoc", TargetColumn = "GeneralTaskGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignment_IU_General_Task_Main", TargetColumn = "GeneralTaskGUID")]
         [Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.BilledAssignmentGeneralTaskAssoc> BilledAssignmentGeneralTaskAssocRecords { get; set; }
 		/// <summary>

@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// An unqualified GeneralTaskMain resolves to this namespace's class, so each task carries
 		/// its own lists.
 		/// </summary>
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "GeneralTaskMain", TargetColumn = "TaskStatusGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "General_Task_Main", TargetColumn = "TaskStatusGUID")]
         [Ignore]
 		public IEnumerable<GeneralTaskMain> GeneralTaskMainRecords { get; set; }
     }

@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// The element is the ParentDisplay GeneralTaskMain, joined on TaskTypeGUID rather than on
 		/// status.
 		/// </summary>
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "GeneralTaskMain", TargetColumn = "TaskTypeGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "General_Task_Main", TargetColumn = "TaskTypeGUID")]
         [Ignore]
 		public IEnumerable<GeneralTaskMain> GeneralTaskMainRecords { get; set; }
     }

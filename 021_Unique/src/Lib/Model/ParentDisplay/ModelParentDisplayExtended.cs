@@ -53,7 +53,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "CALTETIXSetTypeOrUserAgent", TargetColumn = "SetTypeGUID"), Ignore]
         public IEnumerable<Unique.Lib.Model.Display.CALTETIXSetTypeOrUserAgent> CALTETIXSetTypeOrUserAgentRecords { get; set; }
 
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "EquipmentServiceSetTypeAssoc", TargetColumn = "SetTypeGUID"), Ignore]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Equipment_Service_Set_Type_Assoc", TargetColumn = "SetTypeGUID"), Ignore]
         public IEnumerable<Unique.Lib.Model.Display.EquipmentServiceSetTypeAssoc> EquipmentServiceSetTypeAssocRecords { get; set; }
 
         /// <summary>
@@ -266,7 +266,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "CellPhoneMain", TargetColumn = "SiteGUID"), Ignore]
         public IEnumerable<CellPhoneMain> CellPhoneMainRecords { get; set; }
 
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "GeneralTaskMain", TargetColumn = "SiteGUID"), Ignore]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "General_Task_Main", TargetColumn = "SiteGUID"), Ignore]
         public IEnumerable<GeneralTaskMain> GeneralTaskMainRecords { get; set; }
 
         /// <summary>
@@ -280,7 +280,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// <summary>
         /// This matches on DefaultSiteGUID, so it lists templates that default to this site.
         /// </summary>
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "VendorMediaImportTemplate", TargetColumn = "DefaultSiteGUID"), Ignore]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Vendor_Media_Import_Templates", TargetColumn = "DefaultSiteGUID"), Ignore]
         public IEnumerable<VendorMediaImportTemplate> VendorMediaImportTemplateRecords { get; set; }
 
         /// <summary>
@@ -290,7 +290,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "NumberPlanSiteAssociation", TargetColumn = "SiteGUID"), Ignore]
         public IEnumerable<Unique.Lib.Model.Display.NumberPlanSiteAssociation> NumberPlanSiteAssociationRecords { get; set; }
 
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "SiteGUID"), Ignore]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "SiteGUID"), Ignore]
         public IEnumerable<WorkOrderMain> WorkOrderMainRecords { get; set; }
 
         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Building", TargetColumn = "SiteGUID"), Ignore]
@@ -334,7 +334,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "BulkImportCiscoPhone", TargetColumn = "SiteGUID"), Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BulkImportCiscoPhone> BulkImportCiscoPhoneRecords { get; set; }
 
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchSiteAssoc", TargetColumn = "SiteGUID"), Ignore]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchSiteAssociation", TargetColumn = "SiteGUID"), Ignore]
         public IEnumerable<Unique.Lib.Model.Display.SwitchSiteAssoc> SwitchSiteAssocRecords { get; set; }
 
         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "ConnectionGroup", TargetColumn = "SiteGUID"), Ignore]

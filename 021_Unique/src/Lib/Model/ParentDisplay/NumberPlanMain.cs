@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// TargetTable names the table, Template911_DialPlans, while the element type is the
 		/// singular Template911_DialPlan class.
 		/// </summary>
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "Template911_DialPlans", TargetColumn = "NumberPlanMainGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Interface911_DialPlans", TargetColumn = "NumberPlanMainGUID")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.Template911_DialPlan> Template911_DialPlanRecords { get; set; }
 		/// <summary>

@@ -128,13 +128,13 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// <summary>
 		/// A list of Unique.Lib.Model.Display.GeneralTaskMainRecords, reference to OrganizationGUID, SqlTable=GeneralTaskMain
 		/// </summary>
-		[Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "GeneralTaskMain", TargetColumn = "OrganizationGUID")]
+		[Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "General_Task_Main", TargetColumn = "OrganizationGUID")]
 		[Unique.Lib.NPoco.Ignore]
 		public System.Collections.Generic.IEnumerable<GeneralTaskMain> GeneralTaskMainRecords {get; set;}
 		/// <summary>
 		/// A list of Unique.Lib.Model.Display.WorkOrderMainRecords, reference to OrganizationGUID, SqlTable=WorkOrderMain
 		/// </summary>
-		[Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "OrganizationGUID")]
+		[Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "OrganizationGUID")]
 		[Unique.Lib.NPoco.Ignore]
 		public System.Collections.Generic.IEnumerable<WorkOrderMain> WorkOrderMainRecords {get; set;}
 		/// <summary>

@@ -139,7 +139,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchSyncProject", TargetColumn = "ScriptGUID"), Ignore]
         public System.Collections.Generic.IEnumerable<SwitchSyncProject> SwitchSyncProjectRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "ProfileSwitchScriptAssoc", TargetColumn = "ScriptGUID"), Ignore]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Profile_Switch_Script_Association", TargetColumn = "ScriptGUID"), Ignore]
         public System.Collections.Generic.IEnumerable<Unique.Lib.Model.Display.ProfileSwitchScriptAssoc> ProfileSwitchScriptAssocRecords { get; set; }
 
         /// <summary>
@@ -210,7 +210,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// This link keys on CancelScriptWorkFlowGUID, a different column from the link above, in a
         /// table whose name is abbreviated as stored.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchScrptWrkFloAssocCanclFld", TargetColumn = "CancelScriptWorkFlowGUID"), Ignore]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchScriptWorkFlowAssociationCancelFld", TargetColumn = "CancelScriptWorkFlowGUID"), Ignore]
         public System.Collections.Generic.IEnumerable<Unique.Lib.Model.Display.SwitchScrptWrkFloAssocCanclFld> SwitchScrptWrkFloAssocCanclFldRecords { get; set; }
     }
 
@@ -263,7 +263,7 @@ namespace Unique.Lib.Model.ParentDisplay
         public System.Collections.Generic.IEnumerable<SwitchPackageBySoftwareLoad> SwitchPackageBySoftwareLoadRecords { get; set; }
         [ForeignKey(SourceColumn = "GUID", TargetTable = "Switch", TargetColumn = "SoftwareLoadGUID"), Ignore]
         public System.Collections.Generic.IEnumerable<Switch> SwitchRecords { get; set; }
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeatureSoftwareAssoc", TargetColumn = "Software_Load_GUID"), Ignore]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeatureSoftwareAssociation", TargetColumn = "Software_Load_GUID"), Ignore]
         public System.Collections.Generic.IEnumerable<Unique.Lib.Model.Display.SwitchFeatureSoftwareAssoc> SwitchFeatureSoftwareAssocRecords { get; set; }
     }
 

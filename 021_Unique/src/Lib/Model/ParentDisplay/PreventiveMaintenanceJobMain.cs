@@ -82,7 +82,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// </summary>
 		[ForeignKey(
 					SourceColumn = "GUID",
-					TargetTable = "PreventiveMaintenanceJobEmail",
+					TargetTable = "tblPreventiveMaintenanceJobEmail",
 					TargetColumn = "PreventiveMaintenanceJobMainGUID")]
 		[Ignore]
 		public IEnumerable<Display.PreventiveMaintenanceJobEmail> PreventiveMaintenanceJobEmailRecords { get; set; }
@@ -114,7 +114,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// </summary>
 		[ForeignKey(
 					SourceColumn = "GUID",
-					TargetTable = "PreventiveMaintenanceJobProcessMain",
+					TargetTable = "tblPreventiveMaintenanceJobProcessMain",
 					TargetColumn = "PreventiveMaintenanceJobMainGUID")]
 		[Ignore]
 		public IEnumerable<PreventiveMaintenanceJobProcessMain> PreventiveMaintenanceJobProcessMainRecords { get; set; }
@@ -132,7 +132,7 @@ namespace Unique.Lib.Model.ParentDisplay
 
 		[ForeignKey(
 					SourceColumn = "GUID",
-					TargetTable = "PreventiveMaintenanceJobSchedule",
+					TargetTable = "tblPreventiveMaintenanceJobSchedule",
 					TargetColumn = "PreventiveMaintenanceJobMainGUID")]
 		[Ignore]
 		public IEnumerable<Display.PreventiveMaintenanceJobSchedule> PreventiveMaintenanceJobScheduleRecords { get; set; }

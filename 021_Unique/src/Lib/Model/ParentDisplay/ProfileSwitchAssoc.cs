@@ -12,7 +12,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// </summary>
 		[ForeignKey(
 					SourceColumn = "ProfileGUID",
-					TargetTable = "ProfileSwitchScriptAssoc",
+					TargetTable = "Profile_Switch_Script_Association",
 					TargetColumn = "ProfileGUID")]
 		[Ignore]
 		public IEnumerable<Display.ProfileSwitchScriptAssoc> ProfileSwitchScriptAssocRecords { get; set; }
@@ -22,7 +22,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// </summary>
 		[ForeignKey(
 					SourceColumn = "SwitchGUID",
-					TargetTable = "ProfileSwitchScriptAssoc",
+					TargetTable = "Profile_Switch_Script_Association",
 					TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<Display.ProfileSwitchScriptAssoc> Switch_ProfileSwitchScriptAssoc_Switch_Records { get; set; }

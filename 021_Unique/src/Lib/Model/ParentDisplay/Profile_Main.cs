@@ -112,7 +112,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// </summary>
 		[ForeignKey(
 					SourceColumn = "GUID",
-					TargetTable = "ProfileSwitchAssoc",
+					TargetTable = "Profile_Switch_Associations",
 					TargetColumn = "ProfileGUID")]
 		[Ignore]
 		public IEnumerable<ProfileSwitchAssoc> ProfileSwitchAssocRecords { get; set; }
@@ -126,7 +126,7 @@ namespace Unique.Lib.Model.ParentDisplay
 
 		[ForeignKey(
 					SourceColumn = "GUID",
-					TargetTable = "ProfileWorkCenterAssoc",
+					TargetTable = "Profile_Work_Center_Association",
 					TargetColumn = "ProfileGUID")]
 		[Ignore]
 		public IEnumerable<Display.ProfileWorkCenterAssoc> ProfileWorkCenterAssocRecords { get; set; }

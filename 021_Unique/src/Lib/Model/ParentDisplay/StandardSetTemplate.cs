@@ -33,7 +33,7 @@ namespace Unique.Lib.Model.ParentDisplay
     /// </summary>
     [Ignore, ForeignKey(SourceColumn = "GUID", TargetTable = "StandardSetTemplateButtonFeature", TargetColumn = "StandardSetTemplateGUID")]
     public IEnumerable<StandardSetTemplateButtonFeature> StandardSetTemplateButtonFeatureRecords { get; set; }
-    [Ignore, ForeignKey(SourceColumn = "GUID", TargetTable = "StandardSetTemplateCiscoCtiPhone", TargetColumn = "StandardSetTemplateGUID")]
+    [Ignore, ForeignKey(SourceColumn = "GUID", TargetTable = "Standard_Set_Template_Cisco_CTI_Phone", TargetColumn = "StandardSetTemplateGUID")]
     public IEnumerable<Unique.Lib.Model.Display.StandardSetTemplateCiscoCtiPhone> StandardSetTemplateCiscoCtiPhoneRecords { get; set; }
     [Ignore, ForeignKey(SourceColumn = "GUID", TargetTable = "BulkImportCiscoPhone", TargetColumn = "StandardSetTemplateGUID")]
     public IEnumerable<Unique.Lib.Model.Display.BulkImportCiscoPhone> BulkImportCiscoPhoneRecords { get; set; }

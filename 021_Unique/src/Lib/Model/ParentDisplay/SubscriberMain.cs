@@ -108,7 +108,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[Ignore]
 		public IEnumerable<CellPhoneMain> CellPhoneMainRecords { get; set; }
 
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "GeneralTaskMain", TargetColumn = "SubscriberGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "General_Task_Main", TargetColumn = "SubscriberGUID")]
 		[Ignore]
 		public IEnumerable<GeneralTaskMain> GeneralTaskMainRecords { get; set; }
 
@@ -116,7 +116,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[Ignore]
 		public IEnumerable<Display.TCOSubscriber> TCOSubscriberRecords { get; set; }
 
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "SubscriberGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "SubscriberGUID")]
 		[Ignore]
 		public IEnumerable<WorkOrderMain> WorkOrderMainRecords { get; set; }
 
@@ -132,7 +132,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[Ignore]
 		public IEnumerable<Display.BulkImportCellPhone> BulkImportCellPhoneRecords { get; set; }
 
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignSubscriberAssoc", TargetColumn = "SubscriberGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "BilledAssignmentSubscriberAssoc", TargetColumn = "SubscriberGUID")]
 		[Ignore]
 		public IEnumerable<Display.BilledAssignSubscriberAssoc> BilledAssignSubscriberAssocRecords { get; set; }
 

@@ -55,7 +55,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoCtiRoutePoint", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<CiscoCtiRoutePoint> CiscoCtiRoutePointRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchLineClassCode", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Switch_Line_Class_Code", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<SwitchLineClassCode> SwitchLineClassCodeRecords { get; set; }
 		/// <summary>
@@ -63,7 +63,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		/// (FeaturePackages, CiscoAlwaysSync, AvayaPhone, CiscoPhoneModel, CiscoPhoneTemplate) do
 		/// the same. Copy each spelling as written rather than unifying the casing.
 		/// </summary>
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoDataChange", TargetColumn = "SwitchGuid")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_Data_Change", TargetColumn = "SwitchGuid")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.CiscoDataChange> CiscoDataChangeRecords { get; set; }
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchSyncHistory", TargetColumn = "SwitchGUID")]
@@ -155,14 +155,14 @@ namespace Unique.Lib.Model.ParentDisplay
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchRefresh", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.SwitchRefresh> SwitchRefreshRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "ProfileSwitchAssoc", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Profile_Switch_Associations", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<ProfileSwitchAssoc> ProfileSwitchAssocRecords { get; set; }
 		/// <summary>
 		/// The table is SwitchReports and the type is Display.SwitchReport. Both the plural table
 		/// name and the namespace qualifier are needed for this link to point where it does.
 		/// </summary>
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchReports", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Switch Reports", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.SwitchReport> SwitchReportRecords { get; set; }
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoDnDOption", TargetColumn = "SwitchGUID")]
@@ -245,10 +245,10 @@ namespace Unique.Lib.Model.ParentDisplay
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoHoldMOHAudioSource", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<CiscoHoldMOHAudioSource> CiscoHoldMOHAudioSourceRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<WorkOrderMain> WorkOrderMainRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchClassOfRestriction", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Switch_Class_Of_Restriction", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<SwitchClassOfRestriction> SwitchClassOfRestrictionRecords { get; set; }
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "NumberPlanSwitchAssociation", TargetColumn = "SwitchGUID")]
@@ -316,7 +316,7 @@ namespace Unique.Lib.Model.ParentDisplay
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "CALTETIXStation", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<CALTETIXStation> CALTETIXStationRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppDomain", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_MLPP_Domain", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.CiscoMlppDomain> CiscoMlppDomainRecords { get; set; }
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "WorkProject", TargetColumn = "SwitchGUID")]
@@ -328,13 +328,13 @@ namespace Unique.Lib.Model.ParentDisplay
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "CALTETIXStationAddressAssoc", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.CALTETIXStationAddressAssoc> CALTETIXStationAddressAssocRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoMlppIndication", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "Cisco_MLPP_Indication", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<CiscoMlppIndication> CiscoMlppIndicationRecords { get; set; }
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "AuthorizationCode", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<AuthorizationCode> AuthorizationCodeRecords { get; set; }
-		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchSiteAssoc", TargetColumn = "SwitchGUID")]
+		[ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchSiteAssociation", TargetColumn = "SwitchGUID")]
 		[Ignore]
 		public IEnumerable<Unique.Lib.Model.Display.SwitchSiteAssoc> SwitchSiteAssocRecords { get; set; }
 		[ForeignKey(SourceColumn = "GUID", TargetTable = "CiscoAarGroup", TargetColumn = "SwitchGUID")]

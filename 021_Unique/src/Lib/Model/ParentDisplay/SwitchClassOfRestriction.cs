@@ -8,7 +8,7 @@ namespace Unique.Lib.Model.ParentDisplay {
     [Unique.Lib.NPoco.ExplicitColumns]
     [Unique.Lib.NPoco.DisplayModel]
     public class SwitchClassOfRestriction:Unique.Lib.Model.Display.SwitchClassOfRestriction{
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchLineClassCode", TargetColumn = "ClassOfRestrictionGUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Switch_Line_Class_Code", TargetColumn = "ClassOfRestrictionGUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.ParentDisplay.SwitchLineClassCode> SwitchLineClassCodeRecords { get; set; }
        
@@ -41,7 +41,7 @@ namespace Unique.Lib.Model.ParentDisplay {
          /// Matches on SwitchGUID, not GUID. It lists every line class code on the same switch,
          /// whether or not that code uses this restriction class.
          /// </summary>
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "SwitchGUID", TargetTable = "SwitchLineClassCode", TargetColumn = "SwitchGUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "SwitchGUID", TargetTable = "Switch_Line_Class_Code", TargetColumn = "SwitchGUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.ParentDisplay.SwitchLineClassCode> Switch_SwitchLineClassCode_Switch_Records { get; set; }
        

@@ -8,7 +8,7 @@ namespace Unique.Lib.Model.ParentDisplay {
     [Unique.Lib.NPoco.ExplicitColumns]
     [Unique.Lib.NPoco.DisplayModel]
     public class SwitchClassOfService:Unique.Lib.Model.Display.SwitchClassOfService{
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchLineClassCode", TargetColumn = "ClassOfServiceGUID")]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Switch_Line_Class_Code", TargetColumn = "ClassOfServiceGUID")]
         [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.ParentDisplay.SwitchLineClassCode> SwitchLineClassCodeRecords { get; set; }
 
@@ -50,7 +50,7 @@ namespace Unique.Lib.Model.ParentDisplay {
          /// Keyed by SwitchGUID rather than GUID, so this list and the next cover the whole switch,
          /// not just this class.
          /// </summary>
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "SwitchGUID", TargetTable = "SwitchLineClassCode", TargetColumn = "SwitchGUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "SwitchGUID", TargetTable = "Switch_Line_Class_Code", TargetColumn = "SwitchGUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.ParentDisplay.SwitchLineClassCode> Switch_SwitchLineClassCode_Switch_Records { get; set; }
        

@@ -87,12 +87,12 @@ namespace Unique.Lib.Model.ParentDisplay {
          /// Package and software associations both match on Code_GUID, with an underscore unlike
          /// most target columns here.
          /// </summary>
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeaturePackageAssoc", TargetColumn = "Code_GUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeaturePackageAssociation", TargetColumn = "Code_GUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.Display.SwitchFeaturePackageAssoc> SwitchFeaturePackageAssocRecords { get; set; }
        
 
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeatureSoftwareAssoc", TargetColumn = "Code_GUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeatureSoftwareAssociation", TargetColumn = "Code_GUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.Display.SwitchFeatureSoftwareAssoc> SwitchFeatureSoftwareAssocRecords { get; set; }
        

@@ -22,7 +22,7 @@ namespace Unique.Lib.Model.ParentDisplay {
          /// List entries match on CodeFieldGUID, not on a name ending in CustomFieldGUID like the
          /// two parameter tables.
          /// </summary>
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeatureCodeCustomFldList", TargetColumn = "CodeFieldGUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "SwitchFeatureCodeCustomFieldList", TargetColumn = "CodeFieldGUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.Display.SwitchFeatureCodeCustomFldList> SwitchFeatureCodeCustomFldListRecords { get; set; }
        

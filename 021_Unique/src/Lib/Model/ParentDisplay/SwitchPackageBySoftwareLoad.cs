@@ -13,7 +13,7 @@ namespace Unique.Lib.Model.ParentDisplay {
         public System.Collections.Generic.IEnumerable<Lib.Model.Display.SwitchPackageAssoc> SwitchPackageAssocRecords { get; set; }
        
 
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "PackageGUID", TargetTable = "SwitchFeaturePackageAssoc", TargetColumn = "Package_GUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "PackageGUID", TargetTable = "SwitchFeaturePackageAssociation", TargetColumn = "Package_GUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.Display.SwitchFeaturePackageAssoc> SwitchFeaturePackageAssocRecords { get; set; }
        
@@ -22,7 +22,7 @@ namespace Unique.Lib.Model.ParentDisplay {
          /// Keyed by software load instead of package, so it holds feature-package associations for
          /// every package on that load.
          /// </summary>
-         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "Software_Load_GUID", TargetTable = "SwitchFeaturePackageAssoc", TargetColumn = "Software_Load_GUID")]
+         [Unique.Lib.NPoco.ForeignKey(SourceColumn = "Software_Load_GUID", TargetTable = "SwitchFeaturePackageAssociation", TargetColumn = "Software_Load_GUID")]
        [Unique.Lib.NPoco.Ignore]
         public System.Collections.Generic.IEnumerable<Lib.Model.Display.SwitchFeaturePackageAssoc> Software_Load__SwitchFeaturePackageAssoc_Software_Load__Records { get; set; }
        

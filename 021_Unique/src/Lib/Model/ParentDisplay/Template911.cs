@@ -14,7 +14,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// TargetTable values are database table names and can differ from class names. For
         /// example, Template911_DialPlans holds Template911_DialPlan rows.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "Template911_DialPlans", TargetColumn = "Interface911GUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Interface911_DialPlans", TargetColumn = "Interface911GUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.Template911_DialPlan> Template911_DialPlanRecords { get; set; }
         [ForeignKey(SourceColumn = "GUID", TargetTable = "AliFileTransfer", TargetColumn = "Interface911GUID")]
@@ -26,7 +26,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [ForeignKey(SourceColumn = "GUID", TargetTable = "Interface911NENA2LastGeneratedList", TargetColumn = "Interface911GUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.Interface911NENA2LastGeneratedList> Interface911NENA2LastGeneratedListRecords { get; set; }
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "Template911_ColumnMapping", TargetColumn = "Interface911GUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Interface911_ColumnMapping", TargetColumn = "Interface911GUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.Template911_ColumnMapping> Template911_ColumnMappingRecords { get; set; }
 

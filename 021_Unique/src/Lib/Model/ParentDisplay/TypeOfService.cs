@@ -47,14 +47,14 @@ namespace Unique.Lib.Model.ParentDisplay
         /// This table is also a child of UCE_CallType via CallTypeGUID, so an association row links
         /// a type of service and a call type.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountCallTypeReimbursableAssoc", TargetColumn = "TypeOfServiceGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountCallTypeAssoc", TargetColumn = "TypeOfServiceGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingAccountCallTypeReimbursableAssoc> BillingAccountCallTypeReimbursableAssocRecords { get; set; }
         /// <summary>
         /// Matched on DefaultTypeOfServiceGUID, unlike the other ten links. These are service types
         /// that default to this record.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "EquipmentServiceType", TargetColumn = "DefaultTypeOfServiceGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Equipment_Service_Type", TargetColumn = "DefaultTypeOfServiceGUID")]
         [Ignore]
         public IEnumerable<EquipmentServiceType> EquipmentServiceTypeRecords { get; set; }
         [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountEquipmentServiceReimbursableAssociation", TargetColumn = "TypeOfServiceGUID")]

@@ -21,13 +21,13 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Templates match on DefaultCallTypeGUID, so these are templates defaulting to this type.
         /// VendorMediaImportTemplateCallType below lists the explicit associations.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "VendorMediaImportTemplate", TargetColumn = "DefaultCallTypeGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Vendor_Media_Import_Templates", TargetColumn = "DefaultCallTypeGUID")]
         [Ignore]
         public IEnumerable<VendorMediaImportTemplate> VendorMediaImportTemplateRecords { get; set; }
         [ForeignKey(SourceColumn = "GUID", TargetTable = "VendorMediaImportTemplateCallType", TargetColumn = "CallTypeGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.VendorMediaImportTemplateCallType> VendorMediaImportTemplateCallTypeRecords { get; set; }
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountCallTypeReimbursableAssoc", TargetColumn = "CallTypeGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountCallTypeAssoc", TargetColumn = "CallTypeGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.BillingAccountCallTypeReimbursableAssoc> BillingAccountCallTypeReimbursableAssocRecords { get; set; }
         [ForeignKey(SourceColumn = "GUID", TargetTable = "BillingAccountExcludeCallTypes", TargetColumn = "CallTypeGUID")]

@@ -29,7 +29,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// </summary>
         [Unique.Lib.NPoco.ForeignKey(
             SourceColumn = "GUID",
-            TargetTable = "UserActivityLogModelState",
+            TargetTable = "User_Activity_Log_ModelState",
             TargetColumn = "LogGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<Unique.Lib.Model.Display.UserActivityLogModelState> UserActivityLogModelStateRecords { get; set; }
@@ -50,7 +50,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// </summary>
         [Unique.Lib.NPoco.ForeignKey(
             SourceColumn = "GUID",
-            TargetTable = "UserActivityLogRelatedGUID",
+            TargetTable = "User_Activity_Log_RelatedGUID",
             TargetColumn = "LogGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<Unique.Lib.Model.Display.UserActivityLogRelatedGUID> UserActivityLogRelatedGUIDRecords { get; set; }

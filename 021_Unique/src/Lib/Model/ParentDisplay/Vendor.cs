@@ -44,7 +44,7 @@ namespace Unique.Lib.Model.ParentDisplay
         
         [Unique.Lib.NPoco.ForeignKey(
             SourceColumn = "GUID",
-            TargetTable = "VendorMediaImportTemplate",
+            TargetTable = "Vendor_Media_Import_Templates",
             TargetColumn = "VendorGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<VendorMediaImportTemplate> VendorMediaImportTemplateRecords { get; set; }

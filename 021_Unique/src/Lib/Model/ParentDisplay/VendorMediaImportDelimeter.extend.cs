@@ -11,7 +11,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// The column is spelled DelimiterGUID; it must match the database, whatever the class
         /// spelling.
         /// </summary>
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "VendorMediaImportTemplate", TargetColumn = "DelimiterGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Vendor_Media_Import_Templates", TargetColumn = "DelimiterGUID")]
         [Ignore]
         public IEnumerable<VendorMediaImportTemplate> VendorMediaImportTemplateRecords { get; set; }
     }

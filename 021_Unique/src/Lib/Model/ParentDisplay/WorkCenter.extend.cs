@@ -22,7 +22,7 @@ namespace Unique.Lib.Model.ParentDisplay
         [Ignore]
         public IEnumerable<WorkFlowWorkCenterAssociation> WorkFlowWorkCenterAssociationRecords { get; set; }
 
-        [ForeignKey(SourceColumn = "GUID", TargetTable = "ProfileWorkCenterAssoc", TargetColumn = "WorkCenterGUID")]
+        [ForeignKey(SourceColumn = "GUID", TargetTable = "Profile_Work_Center_Association", TargetColumn = "WorkCenterGUID")]
         [Ignore]
         public IEnumerable<Unique.Lib.Model.Display.ProfileWorkCenterAssoc> ProfileWorkCenterAssocRecords { get; set; }
 

@@ -52,7 +52,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Matches DefaultWorkFlowGUID rather than WorkFlowGUID, so only templates naming this
         /// workflow as their default appear.
         /// </summary>
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "VendorMediaImportTemplate", TargetColumn = "DefaultWorkFlowGUID")]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Vendor_Media_Import_Templates", TargetColumn = "DefaultWorkFlowGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<VendorMediaImportTemplate> VendorMediaImportTemplateRecords {get;set;}
 
@@ -63,7 +63,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// <summary>
         /// Resolves to ParentDisplay.WorkOrderMain, so each order brings its own child links.
         /// </summary>
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "WorkFlowGUID")]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "WorkFlowGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<WorkOrderMain> WorkOrderMainRecords {get;set;}
 

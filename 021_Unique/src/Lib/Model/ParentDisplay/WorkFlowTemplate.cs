@@ -16,7 +16,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// Both target tables are named in the plural while the element types are singular; the
         /// strings must follow the table names.
         /// </summary>
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "WorkFlowTemplateDataComponents", TargetColumn = "WorkFlowTemplateGUID")]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrdersWorkFlowTemplateDataComponents", TargetColumn = "WorkFlowTemplateGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<Unique.Lib.Model.Display.WorkFlowTemplateDataComponent> WorkFlowTemplateDataComponentRecords {get;set;}
 

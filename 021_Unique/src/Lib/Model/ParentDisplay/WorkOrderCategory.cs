@@ -23,7 +23,7 @@ namespace Unique.Lib.Model.ParentDisplay
         /// <summary>
         /// Resolves to ParentDisplay.WorkOrderMain, so each order brings its own child links.
         /// </summary>
-        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "WorkOrderMain", TargetColumn = "WorkOrderCategoryGUID")]
+        [Unique.Lib.NPoco.ForeignKey(SourceColumn = "GUID", TargetTable = "Work_Order_Main", TargetColumn = "WorkOrderCategoryGUID")]
         [Unique.Lib.NPoco.Ignore]
         public IEnumerable<WorkOrderMain> WorkOrderMainRecords {get;set;}
 

@@ -36,7 +36,7 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
       {
         //Template911 Data
         DataSet dsTemplate = (DataSet)this.Params.ModelState.HashTable["DataSet"];
-        this.Params.DtColMap = dsTemplate.Tables["Template911_ColumnMapping"];
+        this.Params.DtColMap = dsTemplate.Tables["Interface911_ColumnMapping"];
         this.Params.Help911.InitializeorChange = Convert.ToByte(NENAStatus.I);
       }
 
@@ -77,7 +77,7 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
     {
       //Template911 Data
       DataSet dsTemplate = (DataSet)this.Params.ModelState.HashTable["DataSet"];
-      this.Params.DtColMap = dsTemplate.Tables["Template911_ColumnMapping"];
+      this.Params.DtColMap = dsTemplate.Tables["Interface911_ColumnMapping"];
 
       // Start with empty tables so the Rows.Count checks below work even when a source is skipped,
       // for example AS5300 when StandardRecordsOnly is set.

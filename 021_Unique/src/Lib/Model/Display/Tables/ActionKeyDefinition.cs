@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("ActionKeyDefinition")]
+    [TableName("System_Action_Key_Definition")]
     [PrimaryKey("Action_Key", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

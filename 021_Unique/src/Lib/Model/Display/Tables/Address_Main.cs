@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("Address_Main")]
+    [TableName("Address")]
     [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("BilledAssignSubscriberAssoc")]
+    [TableName("BilledAssignmentSubscriberAssoc")]
     [PrimaryKey("SubscriberGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

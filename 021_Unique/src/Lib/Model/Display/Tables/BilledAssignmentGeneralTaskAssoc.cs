@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("BilledAssignmentGeneralTaskAssoc")]
+    [TableName("BilledAssignment_IU_General_Task_Main")]
     [PrimaryKey("GeneralTaskGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("BilledAssnItemLastRunDate")]
+    [TableName("BilledAssignmentItemLastRunDate")]
     [ExplicitColumns]
     [DisplayModel]
     public class BilledAssnItemLastRunDate : CairsDBRecord<BilledAssnItemLastRunDate>

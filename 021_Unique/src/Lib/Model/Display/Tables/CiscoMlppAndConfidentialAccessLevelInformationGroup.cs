@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("CiscoMlppAndConfidentialAccessLevelInformationGroup")]
+    [TableName("Cisco_Mlpp_and_Confidential_Access_Level_Information_Group")]
     [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("ConfigurationPackageRelatedServices")]
+    [TableName("SchemaPortalConfigurationPackageRelatedServices")]
     [ExplicitColumns]
     [DisplayModel]
     public class ConfigurationPackageRelatedService : CairsDBRecord<ConfigurationPackageRelatedService>

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("DirNumberAssignedBySwitch")]
+    [TableName("DirectoryNumberAssignedBySwitch")]
     [ExplicitColumns]
     [DisplayModel]
     public class DirNumberAssignedBySwitch : CairsDBRecord<DirNumberAssignedBySwitch>

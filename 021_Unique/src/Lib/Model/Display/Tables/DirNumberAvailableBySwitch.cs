@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("DirNumberAvailableBySwitch")]
+    [TableName("DirectoryNumberAvailableBySwitch")]
     [ExplicitColumns]
     [DisplayModel]
     public class DirNumberAvailableBySwitch : CairsDBRecord<DirNumberAvailableBySwitch>

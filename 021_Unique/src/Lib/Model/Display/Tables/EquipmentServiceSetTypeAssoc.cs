@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("EquipmentServiceSetTypeAssoc")]
+    [TableName("Equipment_Service_Set_Type_Assoc")]
     [PrimaryKey("BillableCostGUID,SetTypeGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

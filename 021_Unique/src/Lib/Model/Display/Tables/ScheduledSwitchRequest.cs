@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("ScheduledSwitchRequest")]
+    [TableName("SetMainScheduledSwitchRequest")]
     [ExplicitColumns]
     [DisplayModel]
     public class ScheduledSwitchRequest : CairsDBRecord<ScheduledSwitchRequest>

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchCardNamesByType")]
+    [TableName("Switch Cards")]
     [PrimaryKey("Card_Name,Card_Type,Switch_Type", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

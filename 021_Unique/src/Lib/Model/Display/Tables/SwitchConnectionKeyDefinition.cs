@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchConnectionKeyDefinition")]
+    [TableName("Switch Connection Key")]
     [PrimaryKey("Connection_Key", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

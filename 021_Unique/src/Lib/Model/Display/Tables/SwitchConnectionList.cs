@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchConnectionList")]
+    [TableName("SwitchConnectionView")]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchConnectionList : CairsDBRecord<SwitchConnectionList>

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchFeatureByPackageDetailed")]
+    [TableName("SwitchFeaturesByPackageDetailed")]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchFeatureByPackageDetailed : CairsDBRecord<SwitchFeatureByPackageDetailed>

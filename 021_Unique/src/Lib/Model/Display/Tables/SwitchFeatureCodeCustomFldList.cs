@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchFeatureCodeCustomFldList")]
+    [TableName("SwitchFeatureCodeCustomFieldList")]
     [PrimaryKey("CodeFieldGUID,Value", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

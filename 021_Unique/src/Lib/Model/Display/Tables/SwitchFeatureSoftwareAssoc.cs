@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchFeatureSoftwareAssoc")]
+    [TableName("SwitchFeatureSoftwareAssociation")]
     [PrimaryKey("Code_GUID,Software_Load_GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchList")]
+    [TableName("SwitchView")]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchList : CairsDBRecord<SwitchList>

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchListBySiteName")]
+    [TableName("SwitchSiteNameView")]
     [ExplicitColumns]
     [DisplayModel]
     public class SwitchListBySiteName : CairsDBRecord<SwitchListBySiteName>

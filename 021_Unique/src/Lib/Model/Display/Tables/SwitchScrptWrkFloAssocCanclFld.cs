@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SwitchScrptWrkFloAssocCanclFld")]
+    [TableName("SwitchScriptWorkFlowAssociationCancelFld")]
     [PrimaryKey("CancelScriptWorkFlowGUID,Script_Parameter_SortPosition", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

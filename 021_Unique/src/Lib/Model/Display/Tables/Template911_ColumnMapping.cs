@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("Template911_ColumnMapping")]
+    [TableName("Interface911_ColumnMapping")]
     [PrimaryKey("Guid", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

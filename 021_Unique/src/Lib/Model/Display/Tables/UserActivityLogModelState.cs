@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("UserActivityLogModelState")]
+    [TableName("User_Activity_Log_ModelState")]
     [PrimaryKey("LogGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("UserActivityLogRelatedGUID")]
+    [TableName("User_Activity_Log_RelatedGUID")]
     [PrimaryKey("LogGUID,RelatedGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]

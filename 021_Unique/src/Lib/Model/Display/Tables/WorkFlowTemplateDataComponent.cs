@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("WorkFlowTemplateDataComponents")]
+    [TableName("WorkOrdersWorkFlowTemplateDataComponents")]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkFlowTemplateDataComponent : CairsDBRecord<WorkFlowTemplateDataComponent>

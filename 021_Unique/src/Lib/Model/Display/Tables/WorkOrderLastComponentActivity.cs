@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("WorkOrderLastComponentActivity")]
+    [TableName("WorkOrderLastComponentActivityDate")]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderLastComponentActivity : CairsDBRecord<WorkOrderLastComponentActivity>

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("WorkOrderMain")]
+    [TableName("Work_Order_Main")]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkOrderMain : CairsDBRecord<WorkOrderMain>

@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("WorkPackageRMApprovalDetailLst")]
+    [TableName("WorkPackageRMApprovalDetailList")]
     [ExplicitColumns]
     [DisplayModel]
     public class WorkPackageRMApprovalDetailLst : CairsDBRecord<WorkPackageRMApprovalDetailLst>
