@@ -142,15 +142,15 @@ namespace Unique.Tests
         {
             _db = db;
             DAOSettings.OverrideConnectionString = db.ConnectionString;
-            MetadataDatabase.Execute(db.ConnectionString, @"IF OBJECT_ID('UserActivityLog') IS NULL BEGIN
-                CREATE TABLE [UserActivityLog] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [UserGUID] uniqueidentifier NOT NULL, [ActionGUID] uniqueidentifier NOT NULL,
+            MetadataDatabase.Execute(db.ConnectionString, @"IF OBJECT_ID('User_Activity_Log') IS NULL BEGIN
+                CREATE TABLE [User_Activity_Log] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [UserGUID] uniqueidentifier NOT NULL, [ActionGUID] uniqueidentifier NOT NULL,
                     [Activity_Date] datetime NOT NULL, [Source] nvarchar(50) NULL, [WorkOrderNumber] nvarchar(50) NULL);
                 CREATE TABLE [UserActivityLogPrimaryRecord] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [LogGUID] uniqueidentifier NOT NULL, [Name_or_Number] nvarchar(255) NULL);
                 CREATE TABLE [UserActivityLogFieldDetail] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [UserActivityLogGUID] uniqueidentifier NOT NULL,
                     [UserActivityLogPrimaryRecordGUID] uniqueidentifier NULL, [RecordGUID] uniqueidentifier NULL, [FieldCustomizationGUID] uniqueidentifier NOT NULL,
                     [Old_Value] nvarchar(max) NULL, [New_Value] nvarchar(max) NULL, [Old_Object] varbinary(max) NULL);
-                CREATE TABLE [UserActivityLogRelatedGUID] ([LogGUID] uniqueidentifier NOT NULL, [RelatedGUID] uniqueidentifier NOT NULL);
-                CREATE TABLE [ActionKeyDefinition] ([GUID] uniqueidentifier NOT NULL, [Action_Key] nvarchar(100) NOT NULL PRIMARY KEY, [Action_Name] nvarchar(100) NULL);
+                CREATE TABLE [User_Activity_Log_RelatedGUID] ([LogGUID] uniqueidentifier NOT NULL, [RelatedGUID] uniqueidentifier NOT NULL);
+                CREATE TABLE [System_Action_Key_Definition] ([GUID] uniqueidentifier NOT NULL, [Action_Key] nvarchar(100) NOT NULL PRIMARY KEY, [Action_Name] nvarchar(100) NULL);
                 CREATE TABLE [FieldCustomization] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [Original_Field_Name] nvarchar(100) NULL, [Table_Name] nvarchar(100) NULL,
                     [Custom_Field_Name] nvarchar(100) NULL, [Mask] nvarchar(100) NULL, [Minimum_Length] tinyint NULL, [Maximum_Length] tinyint NULL, [Data_Type] nvarchar(50) NULL,
                     [Is_Drop_Down] bit NULL, [Is_Currency] bit NULL, [Required_By_Admin] bit NULL, [Required_By_System] bit NULL, [Custom_Field_Help] nvarchar(max) NULL,
@@ -170,7 +170,7 @@ namespace Unique.Tests
         public void AnEntryIsWrittenForTheActionWithItsRecordAndTheFieldItsValueComesFrom()
         {
             Guid action = Guid.NewGuid(), customization = Guid.NewGuid(), user = Guid.NewGuid(), record = Guid.NewGuid();
-            MetadataDatabase.Execute(_db.ConnectionString, $@"INSERT INTO ActionKeyDefinition VALUES ('{action}', 'Subscribers.UPDATE.ResetPassword', 'Reset password');
+            MetadataDatabase.Execute(_db.ConnectionString, $@"INSERT INTO System_Action_Key_Definition VALUES ('{action}', 'Subscribers.UPDATE.ResetPassword', 'Reset password');
                 INSERT INTO FieldCustomization (GUID, Original_Field_Name, Table_Name, Custom_Field_Name) VALUES ('{customization}', 'User_Name', 'SubscriberMain', 'Login')");
             var model = new CustomLogModel
             {
@@ -185,9 +185,9 @@ namespace Unique.Tests
 
             Assert.Equal(action, model.MainLogModel.ActionGUID);
             Assert.Equal(customization, model.PrimaryRecord.FieldCustomizationGUID);
-            Assert.Equal("Web", Scalar($"SELECT Source FROM UserActivityLog WHERE UserGUID = '{user}' AND ActionGUID = '{action}'"));
-            Assert.Equal(1, Scalar($@"SELECT COUNT(*) FROM UserActivityLog l JOIN UserActivityLogPrimaryRecord p ON p.LogGUID = l.GUID AND p.Name_or_Number = 'jdoe'
-                JOIN UserActivityLogRelatedGUID r ON r.LogGUID = l.GUID AND r.RelatedGUID = '{record}'
+            Assert.Equal("Web", Scalar($"SELECT Source FROM User_Activity_Log WHERE UserGUID = '{user}' AND ActionGUID = '{action}'"));
+            Assert.Equal(1, Scalar($@"SELECT COUNT(*) FROM User_Activity_Log l JOIN UserActivityLogPrimaryRecord p ON p.LogGUID = l.GUID AND p.Name_or_Number = 'jdoe'
+                JOIN User_Activity_Log_RelatedGUID r ON r.LogGUID = l.GUID AND r.RelatedGUID = '{record}'
                 JOIN UserActivityLogFieldDetail d ON d.UserActivityLogGUID = l.GUID AND d.UserActivityLogPrimaryRecordGUID = p.GUID AND d.RecordGUID = '{record}'
                     AND d.FieldCustomizationGUID = '{customization}' AND d.New_Value = 'jdoe'"));
         }

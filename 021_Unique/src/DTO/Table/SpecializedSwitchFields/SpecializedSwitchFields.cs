@@ -13,7 +13,7 @@ namespace Unique.DTO.Table.SpecializedSwitchFields
 	/// </summary>
 	public class SchemaDef
 	{
-		public const string TableOrViewName = @"SpecializedSwitchFields";
+		public const string TableOrViewName = @"Service_Order_Original_Request_Details_Specialized_Switch";
 		public const string FdEquipmentBillable = @"EquipmentBillable";
 		public const string FdExistingEquipment = @"ExistingEquipment";
 		public const string FdPrimaryDN = @"PrimaryDN";
@@ -48,7 +48,7 @@ namespace Unique.DTO.Table.SpecializedSwitchFields
 		
 		/// <summary>
 		/// With includeTableName set, the result is prefixed with the table, e.g.
-		/// "SpecializedSwitchFields.EquipmentBillable". Without it the result is just
+		/// "Service_Order_Original_Request_Details_Specialized_Switch.EquipmentBillable". Without it the result is just
 		/// "EquipmentBillable". Every Fn method below follows this pattern.
 		/// </summary>
 		public string FnEquipmentBillable(bool includeTableName = false)
@@ -249,8 +249,8 @@ namespace Unique.DTO.Table.SpecializedSwitchFields
 	/// same column. This type declares no primary key and implements only IDTOBase.
 	/// </summary>
 	[Serializable()]
-	[TableOrView(@"SpecializedSwitchFields")]
-	[Lib.NPoco.TableName(@"SpecializedSwitchFields")]
+	[TableOrView(@"Service_Order_Original_Request_Details_Specialized_Switch")]
+	[Lib.NPoco.TableName(@"Service_Order_Original_Request_Details_Specialized_Switch")]
 	[Lib.NPoco.ExplicitColumns()]
 	public class DTOBasic : CoreBase.DTO.IDTOBase
 	{

@@ -7,7 +7,7 @@ namespace Unique.Lib.Model.Constant;
 public static class SpecializedSwitchField {
     #region Constants
 
-    public const string TableName = "SpecializedSwitchFields";
+    public const string TableName = "Service_Order_Original_Request_Details_Specialized_Switch";
 
     public static class Field {
         /// <summary>

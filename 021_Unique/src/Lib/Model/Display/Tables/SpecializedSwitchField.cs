@@ -4,7 +4,7 @@ using Unique.Lib.NPoco;
 namespace Unique.Lib.Model.Display
 {
     [Serializable]
-    [TableName("SpecializedSwitchFields")]
+    [TableName("Service_Order_Original_Request_Details_Specialized_Switch")]
     [ExplicitColumns]
     [DisplayModel]
     public class SpecializedSwitchField : CairsDBRecord<SpecializedSwitchField>
