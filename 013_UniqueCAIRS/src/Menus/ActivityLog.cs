@@ -19,7 +19,7 @@ namespace Unique.CAIRS.Menus
         public ActivityLog()
             : base("Activity Log", "Activity Log")
         {
-            PrimaryTableSchemaKey = "UserActivityLog";
+            PrimaryTableSchemaKey = "User_Activity_Log";
             Description = "View all database changes made by all users.";
             ControlKey = "Standard";
             ParentKey = "Security";
@@ -27,7 +27,7 @@ namespace Unique.CAIRS.Menus
 
         public override void AddViewListItems()
         {
-            AddViewListItem("User Activity Log", "UserActivityLog.List", "Actions.UserActivityLog.LIST", "UserActivityLog", DoSecurityLimits("User Activity Log"), DoSearchGroup("User Activity Log"));
+            AddViewListItem("User Activity Log", "UserActivityLog.List", "Actions.UserActivityLog.LIST", "User_Activity_Log", DoSecurityLimits("User Activity Log"), DoSearchGroup("User Activity Log"));
             // The schema key ends in "List", while the view name ends in "Field Detail List". Both
             // strings are kept as written.
             AddViewListItem("User Activity Log Field Detail List", "UserActivityLogFieldDetail.List", "UserActivityLogFieldDetail.LIST", "UserActivityLogFieldDetailList", DoSecurityLimits("User Activity Log Field Detail List"), DoSearchGroup("User Activity Log Field Detail List"));

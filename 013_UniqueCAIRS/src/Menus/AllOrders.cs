@@ -19,7 +19,7 @@ namespace Unique.CAIRS.Menus
         public AllOrders()
             : base("AllOrders", "All Active Orders")
         {
-            PrimaryTableSchemaKey = "WorkOrderMain";
+            PrimaryTableSchemaKey = "Work_Order_Main";
             Description = "All open orders";
             ControlKey = "Views";
             ParentKey = "Orders";
@@ -29,7 +29,7 @@ namespace Unique.CAIRS.Menus
         {
             // Each view name must match a case in DoSearchGroup exactly. Otherwise the view gets
             // no filter.
-            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
             AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.WithCircuit", "WorkOrderMain.LIST", "WorkOrderListViewWithCircuit", DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));
             AddViewListItem("Work Order List View With Phone", "WorkOrderMain.List.WithPhone", "WorkOrderMain.LIST", "WorkOrderListViewWithPhone", DoSecurityLimits("Work Order List View With Phone"), DoSearchGroup("Work Order List View With Phone"));
             AddViewListItem("Work Order Custom Field View", "WorkOrderReport.List.CustomFields", "WorkOrderMain.LIST", "WorkOrderCustomFieldView", DoSecurityLimits("Work Order Custom Field View"), DoSearchGroup("Work Order Custom Field View"));

@@ -31,7 +31,7 @@ namespace Unique.CAIRS.Menus
 		public AllOrdersandTroubles()
 			: base("All Orders and Troubles", "All Orders and Troubles")
 		{
-			this.PrimaryTableSchemaKey = "WorkOrderMain";
+			this.PrimaryTableSchemaKey = "Work_Order_Main";
 			Description = "Report on all orders and troubles";
 			ControlKey = "Standard";
 			ParentKey = "OrderReports";
@@ -62,7 +62,7 @@ namespace Unique.CAIRS.Menus
 		public AllOrdersandTroublesByCircuit()
 			: base("All Orders and Troubles By Circuit", "All Orders and Troubles By Circuit")
 		{
-			this.PrimaryTableSchemaKey = "WorkOrderMain";
+			this.PrimaryTableSchemaKey = "Work_Order_Main";
 			Description = "Report on all orders and troubles by circuit";
 			ControlKey = "Standard";
 			ParentKey = "OrderReports";
@@ -93,7 +93,7 @@ namespace Unique.CAIRS.Menus
 		public AllOrdersandTroublesByDirectory()
 			: base("All Orders and Troubles By Directory", "All Orders and Troubles By Directory Number")
 		{
-			this.PrimaryTableSchemaKey = "WorkOrderMain";
+			this.PrimaryTableSchemaKey = "Work_Order_Main";
 			Description = "Report on all orders and troubles by directory number";
 			ControlKey = "Standard";
 			ParentKey = "OrderReports";

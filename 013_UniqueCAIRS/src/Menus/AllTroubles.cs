@@ -27,7 +27,7 @@ namespace Unique.CAIRS.Menus
 		public AllTroubles()
 			: base("AllTroubles", "All Active Troubles")
 		{
-			this.PrimaryTableSchemaKey = "WorkOrderMain";
+			this.PrimaryTableSchemaKey = "Work_Order_Main";
 			Description = "All open troubles";
 			ControlKey = "Views";
 			ParentKey = "Troubles";
@@ -39,7 +39,7 @@ namespace Unique.CAIRS.Menus
 		public override void AddViewListItems()
 		{
 			// troubles
-			AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+			AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
 			// These views share the WorkOrderMain.LIST.TROUBLES definition and differ only in
 			// their layout key.
 			AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.WithCircuit", "WorkOrderMain.LIST.TROUBLES", "WorkOrderListViewWithCircuit", DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));

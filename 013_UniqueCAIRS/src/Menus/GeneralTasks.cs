@@ -17,7 +17,7 @@ namespace Unique.CAIRS.Menus
         public GeneralTasks()
             : base(SharedDbKey, SharedDbKey)
         {
-            PrimaryTableSchemaKey = "GeneralTaskMain";
+            PrimaryTableSchemaKey = "General_Task_Main";
 
             Description = "Manage general tasks for orders and tickets.";
             ControlKey = "Views";
@@ -28,7 +28,7 @@ namespace Unique.CAIRS.Menus
 
         public override void AddViewListItems()
         {
-            AddViewListItem("General Task Main", "DisplayBasicMenuView.GeneralTaskMain", "GeneralTask.LIST", "GeneralTaskMain", DoSecurityLimits("General Task Main"), DoSearchGroup("General Task Main"));
+            AddViewListItem("General Task Main", "DisplayBasicMenuView.GeneralTaskMain", "GeneralTask.LIST", "General_Task_Main", DoSecurityLimits("General Task Main"), DoSearchGroup("General Task Main"));
             AddViewListItem("General Task Note List", "GeneralTaskNotes.List.FromMenu", "GeneralTask.LIST.Notes", "GeneralTaskNoteList", DoSecurityLimits("General Task Note List"), DoSearchGroup("General Task Note List"));
             AddViewListItem("General Task Order List", "GeneralTaskOrderList.List", "GeneralTask.LIST.ByOrder", "GeneralTaskOrderList", DoSecurityLimits("General Task Order List"), DoSearchGroup("General Task Order List"));
             AddViewListItem("General Task Type", "GeneralTaskType.List", "GeneralTaskType.LIST", "GeneralTaskType", DoSecurityLimits("General Task Type"), DoSearchGroup("General Task Type"));

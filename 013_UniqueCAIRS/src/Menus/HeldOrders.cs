@@ -23,7 +23,7 @@ namespace Unique.CAIRS.Menus
         {
             // Both held menus read WorkOrderMain; only the IsTroubleTicket value separates orders
             // from troubles.
-            PrimaryTableSchemaKey = "WorkOrderMain";
+            PrimaryTableSchemaKey = "Work_Order_Main";
 
             Description = "Orders currently on hold";
             ControlKey = "Views";
@@ -32,7 +32,7 @@ namespace Unique.CAIRS.Menus
 
         public override void AddViewListItems()
         {
-            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
             // The three list views share the HOLDLIST action key and differ only in list key and
             // view key.
             AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.WithCircuit", "WorkOrderMain.LIST.HOLDLIST", "WorkOrderListViewWithCircuit", DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));

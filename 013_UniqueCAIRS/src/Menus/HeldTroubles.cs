@@ -20,7 +20,7 @@ namespace Unique.CAIRS.Menus
         /// </summary>
         public HeldTroubles() : base(SharedMetaKey, "Held Troubles")
         {
-            PrimaryTableSchemaKey = "WorkOrderMain";
+            PrimaryTableSchemaKey = "Work_Order_Main";
 
             Description = "Troubles currently on hold";
             ControlKey = "Views";
@@ -30,7 +30,7 @@ namespace Unique.CAIRS.Menus
 
         public override void AddViewListItems()
         {
-            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
             // The list views share the HOLDTROUBLES action key instead of HOLDLIST.
             AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.WithCircuit", "WorkOrderMain.LIST.HOLDTROUBLES", "WorkOrderListViewWithCircuit", DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));
             AddViewListItem("Work Order List View With Phone", "WorkOrderMain.List.WithPhone", "WorkOrderMain.LIST.HOLDTROUBLES", "WorkOrderListViewWithPhone", DoSecurityLimits("Work Order List View With Phone"), DoSearchGroup("Work Order List View With Phone"));

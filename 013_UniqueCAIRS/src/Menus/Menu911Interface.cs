@@ -20,7 +20,7 @@ namespace Unique.CAIRS.Menus
         public Menu911Interface()
             : base("911 Interface", "911 Interface")
         {
-            PrimaryTableSchemaKey = "Template911";
+            PrimaryTableSchemaKey = "Interface911";
             Description = "Export data from cairs.net database to a 911 module.";
             ControlKey = "Views";
             ParentKey = "DataSyncCenter";
@@ -30,7 +30,7 @@ namespace Unique.CAIRS.Menus
         {
             // Same casing pattern as the 411 menu: ".List" for the display key and ".LIST" for the
             // action key.
-            AddViewListItem("Template911", "Interface911.List", "Interface911.LIST", "Template911", DoSecurityLimits("Template911"), DoSearchGroup("Template911"));
+            AddViewListItem("Template911", "Interface911.List", "Interface911.LIST", "Interface911", DoSecurityLimits("Template911"), DoSearchGroup("Template911"));
         }
     }
 }

@@ -292,12 +292,12 @@ namespace Unique.CAIRS.Menus
 		public override void AddViewListItems()
 		{
 			AddViewListItem("Switch", "Switch.List", "Actions.Switch.LIST", "Switch", DoSecurityLimits("Switch"), DoSearchGroup("Switch"));
-			AddViewListItem("Switch List By Site Name", "Auto.Switches.SwitchListBySiteName.List", "Switch.LIST.Summary", "SwitchListBySiteName", DoSecurityLimits("Switch List By Site Name"), DoSearchGroup("Switch List By Site Name"));
+			AddViewListItem("Switch List By Site Name", "Auto.Switches.SwitchListBySiteName.List", "Switch.LIST.Summary", "SwitchSiteNameView", DoSecurityLimits("Switch List By Site Name"), DoSearchGroup("Switch List By Site Name"));
 			AddViewListItem("Switch Common Settings Detailed", "SwitchCommonSetting.List", "SwitchCommonSetting.LIST", "SwitchCommonSettingsDetailed", DoSecurityLimits("Switch Common Settings Detailed"), DoSearchGroup("Switch Common Settings Detailed"));
 			// The list control for this view is an InsertUpdate control rather than a .List one,
 			// the same as the class of restriction view below.
 			AddViewListItem("Class Of Service Name", "ClassOfServiceName.InsertUpdate", "ClassOfServiceName.LIST", "ClassOfServiceName", DoSecurityLimits("Class Of Service Name"), DoSearchGroup("Class Of Service Name"));
-			AddViewListItem("Class Of Restriction Name", "ClassOfRestrictionName.InsertUpdate", "ClassOfRestrictionName.LIST", "ClassOfRestrictionName", DoSecurityLimits("Class Of Restriction Name"), DoSearchGroup("Class Of Restriction Name"));
+			AddViewListItem("Class Of Restriction Name", "ClassOfRestrictionName.InsertUpdate", "ClassOfRestrictionName.LIST", "Class_Of_Restriction_Name", DoSecurityLimits("Class Of Restriction Name"), DoSearchGroup("Class Of Restriction Name"));
 			AddViewListItem("Switch Software Load", "SwitchSoftwareLoad.List", "SwitchSoftwareLoad.LIST", "SwitchSoftwareLoad", DoSecurityLimits("Switch Software Load"), DoSearchGroup("Switch Software Load"));
 		}
 

@@ -30,7 +30,7 @@ namespace Unique.CAIRS.Menus
 			* Step 3) Base.ControlKey is set to describe the type of main menu that will be generated.
 			* Step 4) Base.ParentKey is set to the menu that will be the parent menu of this menu.
 			*/
-            PrimaryTableSchemaKey = "WorkOrderMain";
+            PrimaryTableSchemaKey = "Work_Order_Main";
             Description = @"All orders that I created";
             ControlKey = "Views";
             ParentKey = "Orders";
@@ -48,7 +48,7 @@ namespace Unique.CAIRS.Menus
         public override void AddViewListItems()
         {
             AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST",
-                "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+                "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
             AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.WithCircuit",
                 "WorkOrderMain.LIST.MYCREATEDWORKORDERS", "WorkOrderListViewWithCircuit",
                 DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));
@@ -167,12 +167,12 @@ namespace Unique.CAIRS.Menus
                 case "Work Order Main":
                 {
                     var list = new List<SecurityMenuLimitAssociation>();
-                    // The basic view uses table WorkOrderMain with "Created_By_User_GUID"; the
+                    // The basic view uses table Work_Order_Main with "Created_By_User_GUID"; the
                     // list views use their own view names with "Created_by_User_GUID". Field
                     // casing differs by source.
                     list.Add(new SecurityMenuLimitAssociation
                     {
-                        LimitBySecurityKey = "LimitByOwnership", RelatedTableName = "WorkOrderMain",
+                        LimitBySecurityKey = "LimitByOwnership", RelatedTableName = "Work_Order_Main",
                         RelatedFieldName = "Created_By_User_GUID", AlwaysApply = true
                     });
                     return list;

@@ -29,7 +29,7 @@ namespace Unique.CAIRS.Menus
 			* Step 3) Base.ControlKey is set to describe the type of main menu that will be generated.
 			* Step 4) Base.ParentKey is set to the menu that will be the parent menu of this menu.
 			*/
-            PrimaryTableSchemaKey = "WorkOrderMain";
+            PrimaryTableSchemaKey = "Work_Order_Main";
             Description = @"Troubles that I created";
             ControlKey = "Views";
             ParentKey = "Troubles";
@@ -46,7 +46,7 @@ namespace Unique.CAIRS.Menus
         public override void AddViewListItems()
         {
             AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST",
-                "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+                "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
             AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.WithCircuit",
                 "WorkOrderMain.LIST.MYCREATEDTROUBLES", "WorkOrderListViewWithCircuit",
                 DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));
@@ -169,7 +169,7 @@ namespace Unique.CAIRS.Menus
                     // "Created_by_User_GUID". Each must match its own source's field name.
                     list.Add(new SecurityMenuLimitAssociation
                     {
-                        LimitBySecurityKey = "LimitByOwnership", RelatedTableName = "WorkOrderMain",
+                        LimitBySecurityKey = "LimitByOwnership", RelatedTableName = "Work_Order_Main",
                         RelatedFieldName = "Created_By_User_GUID", AlwaysApply = true
                     });
                     return list;

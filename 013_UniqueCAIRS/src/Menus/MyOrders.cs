@@ -15,7 +15,7 @@ namespace Unique.CAIRS.Menus
 
         public MyOrders() : base("MyOrders", "Orders Assigned to Me" )
         {
-            this.PrimaryTableSchemaKey = "WorkOrderMain";
+            this.PrimaryTableSchemaKey = "Work_Order_Main";
             this.Description = @"Orders that were sent to the current user.";
             this.ControlKey = "Views";
             this.ParentKey = "Orders";
@@ -30,7 +30,7 @@ namespace Unique.CAIRS.Menus
         {    
             // "Work Order Main" and the two category views match no case below, so they get
             // whatever the base class returns for search and limits.
-            this.AddViewListItem("Work Order Main", @"WorkOrderMain.List", "Actions.WorkOrderMain.LIST", @"WorkOrderMain", this.DoSecurityLimits("Work Order Main"), this.DoSearchGroup("Work Order Main"));
+            this.AddViewListItem("Work Order Main", @"WorkOrderMain.List", "Actions.WorkOrderMain.LIST", @"Work_Order_Main", this.DoSecurityLimits("Work Order Main"), this.DoSearchGroup("Work Order Main"));
             this.AddViewListItem("Work Order List View Expanded", @"DisplayBasicMenuView.WorkOrderListViewExpanded", "WorkOrder.LIST", @"WorkOrderListViewExpanded", this.DoSecurityLimits("Work Order List View Expanded"), this.DoSearchGroup("Work Order List View Expanded"));
             // The circuit and phone views share one action key, so a change to that key affects
             // both views.

@@ -15,7 +15,7 @@ namespace Unique.CAIRS.Menus
 
         public MyWorkCenterTroubles() : base("MyWorkCenterTroubles", "My Work Center Troubles" )
         {
-            this.PrimaryTableSchemaKey = "WorkOrderMain";
+            this.PrimaryTableSchemaKey = "Work_Order_Main";
             this.Description = @"Troubles in a work center that the current user has access to.";
             this.ControlKey = "Views";
             this.ParentKey = "Troubles";
@@ -27,7 +27,7 @@ namespace Unique.CAIRS.Menus
         /// </summary>
         public override void AddViewListItems()
         {    
-            this.AddViewListItem("Work Order Main", @"WorkOrderMain.List", "Actions.WorkOrderMain.LIST", @"WorkOrderMain", this.DoSecurityLimits("Work Order Main"), this.DoSearchGroup("Work Order Main"));
+            this.AddViewListItem("Work Order Main", @"WorkOrderMain.List", "Actions.WorkOrderMain.LIST", @"Work_Order_Main", this.DoSecurityLimits("Work Order Main"), this.DoSearchGroup("Work Order Main"));
             this.AddViewListItem("Work Order List View Expanded", @"DisplayBasicMenuView.WorkOrderListViewExpanded", "WorkOrder.LIST", @"WorkOrderListViewExpanded", this.DoSecurityLimits("Work Order List View Expanded"), this.DoSearchGroup("Work Order List View Expanded"));
             this.AddViewListItem("Work Order List View With Circuit", @"WorkOrderMain.List.WithCircuit", "WorkOrderMain.LIST.MYWORKCENTERTROUBLES", @"WorkOrderListViewWithCircuit", this.DoSecurityLimits("Work Order List View With Circuit"), this.DoSearchGroup("Work Order List View With Circuit"));
             this.AddViewListItem("Work Order List View With Phone", @"WorkOrderMain.List.WithPhone", "WorkOrderMain.LIST.MYWORKCENTERTROUBLES", @"WorkOrderListViewWithPhone", this.DoSecurityLimits("Work Order List View With Phone"), this.DoSearchGroup("Work Order List View With Phone"));

@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Menus
 
     public OrderHistory():base("OrderHistory", "Order History")
     {
-      PrimaryTableSchemaKey = "WorkOrderMain";
+      PrimaryTableSchemaKey = "Work_Order_Main";
       // Order history shows only closed or cancelled orders that are not trouble tickets; that
       // comes from the two search overrides below.
       Description = "All closed and cancelled orders";
@@ -24,7 +24,7 @@ namespace Unique.CAIRS.Menus
     {
       // The first seven views share the history filter; "Work Order Category" and "Work Order Note
       // Category" get only base search groups.
-      AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+      AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
       AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.HistoryWithCircuit", "WorkOrderMain.LIST.HISTORYLIST", "WorkOrderListViewWithCircuit", DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));
       AddViewListItem("Work Order List View With Phone", "WorkOrderMain.List.HistoryWithPhone", "WorkOrderMain.LIST.HISTORYLIST", "WorkOrderListViewWithPhone", DoSecurityLimits("Work Order List View With Phone"), DoSearchGroup("Work Order List View With Phone"));
       // Several views reuse the WorkOrderMain.LIST.HISTORYLIST list key with different view keys,

@@ -30,7 +30,7 @@ namespace Unique.CAIRS.Menus
             // use plain ones.
             AddViewListItem("Preventive Maintenance Job Main", "PreventiveMaintenanceJobMain.List", "Actions.PreventiveMaintenanceJobMain.LIST", "PreventiveMaintenanceJobMain", DoSecurityLimits("Preventive Maintenance Job Main"), DoSearchGroup("Preventive Maintenance Job Main"));
             AddViewListItem("Preventive Maintenance Job List", "PreventiveMaintenanceJob.List", "PreventiveMaintenanceJob.LIST", "PreventiveMaintenanceJobList", DoSecurityLimits("Preventive Maintenance Job List"), DoSearchGroup("Preventive Maintenance Job List"));
-            AddViewListItem("Preventive Maintenance Job Type", "PreventiveMaintenanceJobType.List", "PreventiveMaintenanceJobType.LIST", "PreventiveMaintenanceJobType", DoSecurityLimits("Preventive Maintenance Job Type"), DoSearchGroup("Preventive Maintenance Job Type"));
+            AddViewListItem("Preventive Maintenance Job Type", "PreventiveMaintenanceJobType.List", "PreventiveMaintenanceJobType.LIST", "PM_Job_Type", DoSecurityLimits("Preventive Maintenance Job Type"), DoSearchGroup("Preventive Maintenance Job Type"));
         }
     }
 }

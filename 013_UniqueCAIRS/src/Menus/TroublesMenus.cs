@@ -15,7 +15,7 @@ namespace Unique.CAIRS.Menus {
             : base(SharedMetaKey, "Trouble History") {
             // Records come from the WorkOrderMain schema. The "IsTroubleTicket" filter below is
             // what separates troubles from other work orders in that schema.
-            PrimaryTableSchemaKey = "WorkOrderMain";
+            PrimaryTableSchemaKey = "Work_Order_Main";
             Description = "All closed and cancelled troubles";
             ControlKey = "Views";
             // This matches the SharedMetaKey of the Troubles menu, which also adds this menu as a
@@ -31,7 +31,7 @@ namespace Unique.CAIRS.Menus {
         /// closed-ticket filter.
         /// </summary>
         public override void AddViewListItems() {
-            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "WorkOrderMain", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
+            AddViewListItem("Work Order Main", "DisplayBasicMenuView.WorkOrderMain", "WorkOrder.LIST", "Work_Order_Main", DoSecurityLimits("Work Order Main"), DoSearchGroup("Work Order Main"));
             AddViewListItem("Work Order List View With Circuit", "WorkOrderMain.List.HistoryWithCircuit", "WorkOrderMain.LIST.TROUBLESHISTORY", "WorkOrderListViewWithCircuit", DoSecurityLimits("Work Order List View With Circuit"), DoSearchGroup("Work Order List View With Circuit"));
             AddViewListItem("Work Order List View With Phone", "WorkOrderMain.List.HistoryWithPhone", "WorkOrderMain.LIST.TROUBLESHISTORY", "WorkOrderListViewWithPhone", DoSecurityLimits("Work Order List View With Phone"), DoSearchGroup("Work Order List View With Phone"));
             AddViewListItem("Work Order Custom Field View", "WorkOrderReport.List.CustomFields", "WorkOrderMain.LIST.TROUBLESHISTORY", "WorkOrderCustomFieldView", DoSecurityLimits("Work Order Custom Field View"), DoSearchGroup("Work Order Custom Field View"));

@@ -17,7 +17,7 @@ namespace Unique.CAIRS.Menus
     {
       // The primary table key differs from the class name, so it cannot be replaced with
       // SharedMetaKey.
-      PrimaryTableSchemaKey = "VendorMediaImportTemplate";
+      PrimaryTableSchemaKey = "Vendor_Media_Import_Templates";
       Description = "Create a template to use when you import.";
       ControlKey = "Standard";
       ParentKey = "VendorInvoicesandMedia";
@@ -25,7 +25,7 @@ namespace Unique.CAIRS.Menus
     public override void AddViewListItems()
     {
       // Lists templates through the ListTemplateDisabled action key.
-      AddViewListItem("Vendor Media Import Template", "VendorMediaImportTemplate.List", "VendorMediaImportTemplate.LIST.ListTemplateDisabled", "VendorMediaImportTemplate", DoSecurityLimits("Vendor Media Import Template"), DoSearchGroup("Vendor Media Import Template"));
+      AddViewListItem("Vendor Media Import Template", "VendorMediaImportTemplate.List", "VendorMediaImportTemplate.LIST.ListTemplateDisabled", "Vendor_Media_Import_Templates", DoSecurityLimits("Vendor Media Import Template"), DoSearchGroup("Vendor Media Import Template"));
     }
   }
 }
