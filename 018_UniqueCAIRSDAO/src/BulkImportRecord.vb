@@ -179,7 +179,7 @@ Public Class BulkImportRecord
         ' project.
         l_defaults.HashTable("GUID") = p_modelState.HashTable("GUID")
         l_defaults.HashTable("Metadata_DataCaption") = "Work Order Default Values"
-        l_defaults.HashTable("Metadata_RuleSet") = RuleLoader.LoadSchemaRules("BulkImportProjectWorkOrderDefault")
+        l_defaults.HashTable("Metadata_RuleSet") = RuleLoader.LoadSchemaRules("tblBulkImportProjectWorkOrderDefault")
 
         ' The child key matches a case in ManageCustomActionKey, so the call comes back into this
         ' class. The result is appended, so sections appear in ModelList in the order they are

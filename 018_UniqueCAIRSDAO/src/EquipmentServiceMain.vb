@@ -142,7 +142,7 @@ Public Class EquipmentServiceMain
         Dim daoh As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cb As New DAOHelper.DAOCommandBuilder(daoh)
         cb.AddRawSQLText("SELECT * FROM ")
-        cb.AddRawSQLText("EquipmentServiceType")
+        cb.AddRawSQLText("Equipment_Service_Type")
 
         Dim grp As New Search.Group(Search.SearchOperator.[AND])
         Dim billingTypeSearch As Search.Item

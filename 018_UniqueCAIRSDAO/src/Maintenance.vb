@@ -1123,7 +1123,7 @@ Public Class Maintenance
             'Step 1: Auto Join Sites to SwitchSiteAssoc table.
             If isSwitchRelated Then
                 switchGuid = CType(p_modelState.HashTable("SwitchGUID"), Guid)
-                sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "SwitchSiteAssoc", SwitchSiteAssociation.Fields.SiteGUID.ToString))
+                sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "SwitchSiteAssociation", SwitchSiteAssociation.Fields.SiteGUID.ToString))
             End If
 
             If isDialPlanRelated Then
@@ -2013,7 +2013,7 @@ Public Class Maintenance
 
     Private Sub Do_TestDBConnection(ByVal p_modelState As Utilities.ModelState)
         Dim daoManager As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
-        Dim dt As DataTable = daoManager.FillManager.FillSchema("UserActivityLog", True)
+        Dim dt As DataTable = daoManager.FillManager.FillSchema("User_Activity_Log", True)
         Dim ds As DataSet = New DataSet
         ds.Tables.Add(dt)
         p_modelState.HashTable.Add("DataSet", ds)

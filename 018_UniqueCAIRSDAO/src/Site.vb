@@ -227,7 +227,7 @@ Public Class Site
         builder.AddRawSQLText(ADOMod.SQLInnerJoin( _
                             sites.TableName, _
                             sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
-                            "SwitchSiteAssoc", _
+                            "SwitchSiteAssociation", _
                             CAIRS.Common.Schema.SwitchSiteAssociation.Fields.SiteGUID.ToString))
       End If
       If hasNumberPlanGuid Then

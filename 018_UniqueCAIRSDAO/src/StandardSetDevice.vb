@@ -560,7 +560,7 @@ Public Class StandardSetDevice
     'Cisco Mlpp And Confidential Access Level Information Group
     groupModelState = New ModelState("CiscoMlppAndConfidentialAccessLevelInformationGroup.LIST")
     groupModelState.HashTable("Metadata_DataCaption") = "MLPP and Confidential Access"
-    groupModelState.HashTable("Metadata_RuleSet") = RuleLoader.LoadSchemaRules("CiscoMlppAndConfidentialAccessLevelInformationGroup")
+    groupModelState.HashTable("Metadata_RuleSet") = RuleLoader.LoadSchemaRules("Cisco_Mlpp_and_Confidential_Access_Level_Information_Group")
     groupModelState.HashTable("GUID") = phoneGUID
 
     PerformActionAndAddSubModel(p_modelState, groupModelState, hasPhoneRecord)

@@ -427,7 +427,7 @@ Partial Public Class SwitchSync
       ''' Same find-or-create pattern as GetCosGuid, for class of restriction.
       ''' </summary>
       Private Function GetCorGuid(ByVal cor As String, ByVal switchGuid As Guid) As Guid
-         Dim value As Guid = GetGuidValueBySwitch(cor, switchGuid, "SwitchClassOfRestriction",
+         Dim value As Guid = GetGuidValueBySwitch(cor, switchGuid, "Switch_Class_Of_Restriction",
                                                   Unique.CAIRS.Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString)
          If value = Guid.Empty Then
             value = Guid.NewGuid

@@ -431,7 +431,7 @@ Public Class WorkOrder
         Dim schemaFields As New Schema.WorkOrderMain
         Dim dbConnection As DbConnection = daoHelper.DB.CreateConnection
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
-        Dim tablename As String = "WorkOrderMain"
+        Dim tablename As String = "Work_Order_Main"
 
         da = daoHelper.GetAdapterWithCommandBuilder()
         dac.AddRawSQLText("UPDATE " & tablename)

@@ -429,7 +429,7 @@ Partial Public Class WorkOrderMain
         bldrCommand.AddRawSQLText("SELECT ")
         bldrCommand.AddRawSQLText(fldName)
         bldrCommand.AddRawSQLText(" FROM ")
-        bldrCommand.AddRawSQLText("WorkOrderMain")
+        bldrCommand.AddRawSQLText("Work_Order_Main")
         bldrCommand.AddRawSQLText(" WHERE ")
 
         ' Matches every order number that starts with the main number and a hyphen, including

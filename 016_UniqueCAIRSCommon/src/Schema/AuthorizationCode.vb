@@ -116,10 +116,10 @@ Namespace Schema
             If dsNew.Tables.Contains("OrgData") Then OrgData.RelateToOrganizationGUID(dsNew, TableName, Fn(Fields.OrganizationGUID), Data.Rule.None, Data.Rule.None)
             If dsNew.Tables.Contains("SubscriberMain") Then SubscriberMain.RelateToSubscriberMainGuid(dsNew, TableName, Fn(Fields.SubscriberGUID), Data.Rule.None, Data.Rule.None)
             If dsNew.Tables.Contains("ClassOfServiceName") Then ClassOfServiceName.RelateToNameGuid(dsNew, TableName, Fn(Fields.ClassOfServiceGUID), Data.Rule.None, Data.Rule.None)
-            If dsNew.Tables.Contains("ClassOfRestrictionName") Then ClassOfRestrictionName.RelateToNameGuid(dsNew, TableName, Fn(Fields.ClassOfRestrictionGUID), Data.Rule.None, Data.Rule.None)
+            If dsNew.Tables.Contains("Class_Of_Restriction_Name") Then ClassOfRestrictionName.RelateToNameGuid(dsNew, TableName, Fn(Fields.ClassOfRestrictionGUID), Data.Rule.None, Data.Rule.None)
 
             If dsNew.Tables.Contains("SwitchClassOfService") Then SwitchClassOfService.RelateToCOSGuid(dsNew, TableName, Fn(Fields.SwitchCOSGuid), Data.Rule.None, Data.Rule.None)
-            If dsNew.Tables.Contains("SwitchClassOfRestriction") Then SwitchClassOfRestriction.RelateToCORGuid(dsNew, TableName, Fn(Fields.SwitchCORGuid), Data.Rule.None, Data.Rule.None)
+            If dsNew.Tables.Contains("Switch_Class_Of_Restriction") Then SwitchClassOfRestriction.RelateToCORGuid(dsNew, TableName, Fn(Fields.SwitchCORGuid), Data.Rule.None, Data.Rule.None)
 
             If dsNew.Tables.Contains(Switch.TblName) Then Switch.RelateToGroupGUID(dsNew, TableName, Fn(Fields.SwitchGUID), Data.Rule.None, Data.Rule.None)
         End Sub

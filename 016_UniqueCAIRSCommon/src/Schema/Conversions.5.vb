@@ -18,7 +18,7 @@ Namespace Schema
             ''' re-added here.
             ''' </summary>
             Public Overrides Sub RunConversion(ByVal params As IConvertDataParams)
-                Const TABLE_UserActivityLog As String = "UserActivityLog"
+                Const TABLE_UserActivityLog As String = "User_Activity_Log"
                 Dim daoManger As IDAOManager = DAOFactory.CreateSqlServerDAOManager(params.ConnectionStringSQL)
                 ' OpenConnection gives the DDL helper a live connection. The Using block closes it
                 ' even if a removal throws.

@@ -552,7 +552,7 @@ Partial Public Class DirectoryLineProperties
 
                 Case Fields.ClassOfRestrictionGUID.ToString
 
-                    sClassOfServiceTableName = "SwitchClassOfRestriction"
+                    sClassOfServiceTableName = "Switch_Class_Of_Restriction"
                     sClassOfServiceFieldName = SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString
                     sClassOfServiceNameGuidField = SwitchClassOfRestriction.Fields.NameGuid.ToString
 
@@ -646,7 +646,7 @@ Partial Public Class DirectoryLineProperties
 
                 Case Fields.CORNameGUID.ToString
 
-                    sClassOfServiceTableName = "ClassOfRestrictionName"
+                    sClassOfServiceTableName = "Class_Of_Restriction_Name"
                     sClassOfServiceFieldName = ClassOfRestrictionName.Fields.Class_Of_Restriction_Name.ToString
 
 
@@ -701,11 +701,11 @@ Partial Public Class DirectoryLineProperties
                 ' Both LCC columns read the same table and display field. The column name only
                 ' matters again when choosing the COS/COR filter below.
                 Case Fields.LineClassCodeGUID.ToString
-                    sLCCTableName = "SwitchLineClassCode"
+                    sLCCTableName = "Switch_Line_Class_Code"
                     sLCCLCCFieldName = SwitchLineClassCode.Fields.Line_Class_Code.ToString
 
                 Case Fields.DataLineClassCodeGUID.ToString
-                    sLCCTableName = "SwitchLineClassCode"
+                    sLCCTableName = "Switch_Line_Class_Code"
                     sLCCLCCFieldName = SwitchLineClassCode.Fields.Line_Class_Code.ToString
 
                 Case Else

@@ -54,8 +54,8 @@ Public Class StandardFeatureParameter
                 .AddRequiredParent("SwitchFeatureCodeCustomField", Fn(Fields.SwitchFeatureCodeCustomFieldGUID), "")
                 ' These two entries name the same parent table. Together they require the setting
                 ' value to be one of the listed values for that custom field.
-                .AddRequiredParent("SwitchFeatureCodeCustomFldList", Fn(Fields.SwitchFeatureCodeCustomFieldGUID), SwitchFeatureCodeCustomFieldList.Fields.CodeFieldGUID.ToString)
-                .AddRequiredParent("SwitchFeatureCodeCustomFldList", Fn(Fields.Feature_Setting_Value), SwitchFeatureCodeCustomFieldList.Fields.Value.ToString)
+                .AddRequiredParent("SwitchFeatureCodeCustomFieldList", Fn(Fields.SwitchFeatureCodeCustomFieldGUID), SwitchFeatureCodeCustomFieldList.Fields.CodeFieldGUID.ToString)
+                .AddRequiredParent("SwitchFeatureCodeCustomFieldList", Fn(Fields.Feature_Setting_Value), SwitchFeatureCodeCustomFieldList.Fields.Value.ToString)
             End With
             Dim customFieldList As New SwitchFeatureCodeCustomFieldList
             ' This builds a two-column relationship: (SwitchFeatureCodeCustomFieldGUID,

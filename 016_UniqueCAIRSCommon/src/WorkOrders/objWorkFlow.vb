@@ -1030,7 +1030,7 @@ End Class
         Get
             Dim c As New DataComponent("General")
             c.ComponentType = componentType.General
-            c.ComponentView = "GeneralTaskMain"
+            c.ComponentView = "General_Task_Main"
             c.EditScreen = "Cairs.FrmGeneralTaskMain"
             c.ListActionKey = "GeneralTask.LIST"
             c.KeyDataField = New DataField("Component", "GeneralTaskMain")

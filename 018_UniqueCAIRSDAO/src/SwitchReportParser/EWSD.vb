@@ -376,7 +376,7 @@ Namespace SwitchReportParser
                     Dim portGroupSearch As New Search.Group(Search.SearchOperator.And)
                     portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.SwitchGUID.ToString, "=", m_switchGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
                     portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchLineClassCode.Fields.Line_Class_Code.ToString, "=", portGroupID, DbType.String, "", Search.SimpleSqlFunctionType.None))
-                    dtPortGroup = m_DoSelectWithoutDisplay("SwitchLineClassCode", portGroupSearch, True, "")
+                    dtPortGroup = m_DoSelectWithoutDisplay("Switch_Line_Class_Code", portGroupSearch, True, "")
 
                     If dtPortGroup.Rows.Count > 0 Then
                         drPortGroup = dtPortGroup.Rows(0)
@@ -402,7 +402,7 @@ Namespace SwitchReportParser
                         ' DataSwitchClassOfService value.
                         portGroupSearch.AddItemToSearch(New Search.Item(Common.Schema.SwitchClassOfRestriction.Fields.Guid.ToString, "=", dataLCCGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
 
-                        dtCOR = m_DoSelectWithoutDisplay("SwitchClassOfRestriction", portGroupSearch, True, "")
+                        dtCOR = m_DoSelectWithoutDisplay("Switch_Class_Of_Restriction", portGroupSearch, True, "")
                         If dtCOR.Rows.Count > 0 Then
                             drCOR = dtCOR.Rows(0)
                             classOfRestriction = drCOR(COR_itcc.Fn(Common.Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction, False))

@@ -46,7 +46,7 @@ Namespace CustomReport.DataFields
 		End Sub
 
 		Public Sub WorkOrderOrTrouble(ByVal sourceData As Transfer.Data.CellDataProperties)
-			sourceData.RelatedLookupTableName = "WorkOrderMain"
+			sourceData.RelatedLookupTableName = "Work_Order_Main"
 			sourceData.RelatedDisplayField = Common.Schema.WorkOrderMain.Fields.Order_Number.ToString
 		End Sub
 	End Class

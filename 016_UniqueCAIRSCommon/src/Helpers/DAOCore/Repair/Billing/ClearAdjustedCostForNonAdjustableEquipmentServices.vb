@@ -108,7 +108,7 @@ Namespace Helpers.DAOCore.Repair.Billing
 			cmd.AddFromClause()
 			' An assigned item is cleared only when its item's main record's type disallows
 			' adjustment.
-			cmd.AddInnerJoin("EquipmentServiceType", CAIRS.Common.Schema.EquipmentServiceType.Fields.GUID.ToString, "EquipmentServiceMain", CAIRS.Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString, True, Nothing, False)
+			cmd.AddInnerJoin("Equipment_Service_Type", CAIRS.Common.Schema.EquipmentServiceType.Fields.GUID.ToString, "EquipmentServiceMain", CAIRS.Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString, True, Nothing, False)
 			cmd.AddInnerJoin("EquipmentServiceMain", CAIRS.Common.Schema.EquipmentServiceMain.Fields.GUID.ToString, "EquipmentServiceItem", CAIRS.Common.Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString, False, Nothing, False)
 			cmd.AddInnerJoin("EquipmentServiceItem", CAIRS.Common.Schema.EquipmentServiceItem.Fields.GUID.ToString, "EquipmentServiceAssignedItem", CAIRS.Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID.ToString, False, Nothing, False)
 
