@@ -45,7 +45,7 @@ Public Class FrmManageStatusMain
         If isNewStatus Then
             ' Only new requests are stamped with the current user's GUID; edits keep the stored
             ' value.
-            m_frmDetails.amcDetails.CurrentFieldValue(schStatusAcct.Fn(Common.Schema.AccountStatusManagement.Fields.PersonGUid, False), True, False, False) = Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID
+            m_frmDetails.amcDetails.CurrentFieldValue(schStatusAcct.Fn(Common.Schema.AccountStatusManagement.Fields.UserGUID, False), True, False, False) = Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID
         End If
 
         Try

@@ -28,7 +28,7 @@ Public Class FrmSMNoteDetails
 
             ' Ties the note to its set; this is written only after Initialize has been given the
             ' model state.
-            amcNote.CurrentFieldValue(CAIRSCommon.Schema.SetNotes.Fields.SetGuid.ToString()) = m_setGuid
+            amcNote.CurrentFieldValue(CAIRSCommon.Schema.SetNotes.Fields.SetMainGUID.ToString()) = m_setGuid
 
         Catch ex As Exception
             ' Errors are shown rather than rethrown, so construction still completes.

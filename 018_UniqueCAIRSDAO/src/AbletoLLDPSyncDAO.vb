@@ -252,9 +252,9 @@ Public Class SwitchSyncScriptArgs
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As New DAOBaseHelper(New Common.Actions.SwitchSyncScriptArgs, "SwitchSyncScriptArgs")
 
-        daoSettings.ParentGuidFieldName = Schema.SwitchSyncScriptArgs.Fields.SwitchSyncScriptArgsRecGuid.ToString
-        daoSettings.PrimaryKeyName = Schema.SwitchSyncScriptArgs.Fields.SwitchSyncScriptArgsRecGuid.ToString
-        daoSettings.DeleteFieldName = Schema.SwitchSyncScriptArgs.Fields.SwitchSyncScriptArgsRecGuid.ToString
+        daoSettings.ParentGuidFieldName = Schema.SwitchSyncScriptArgs.Fields.SwitchSyncProjectGUID.ToString
+        daoSettings.PrimaryKeyName = Schema.SwitchSyncScriptArgs.Fields.GUID.ToString
+        daoSettings.DeleteFieldName = Schema.SwitchSyncScriptArgs.Fields.GUID.ToString
         daoSettings.Displays.InsertUpdate = "SwitchSyncScriptArgs.InsertUpdate"
         daoSettings.SourceSchema = New Schema.SwitchSyncScriptArgs()
         daoSettings.Displays.List = "SwitchSyncScriptArgs.List"

@@ -37,7 +37,7 @@ Public Class AccountStatusChangeType : Inherits DAOBase
     ''' </summary>
     Private Function AccountStatusTypeInUse(ByVal daoHelper As DAOHelper, changeTypeGuid As Guid) As Boolean
         Dim schema As New Common.Schema.AccountStatusManagement()
-        Return RecordInUse(daoHelper, changeTypeGuid, schema.TableName, schema.Fn(Common.Schema.AccountStatusManagement.Fields.change_type))
+        Return RecordInUse(daoHelper, changeTypeGuid, schema.TableName, schema.Fn(Common.Schema.AccountStatusManagement.Fields.AccountStatusChangeTypeGUID))
     End Function
 
 End Class

@@ -19,7 +19,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
         returnValue.PrimarySortField = schema.Fn(Common.Schema.AccountStatusManagement.Fields.date_requested) & " DESC"
         returnValue.SecondarySortField = schema.Fn(Common.Schema.AccountStatusManagement.Fields.date_applied) & " DESC"
         returnValue.SourceSchema = schema
-        returnValue.ParentGuidFieldName = schema.Fn(Common.Schema.AccountStatusManagement.Fields.billing_account_guid)
+        returnValue.ParentGuidFieldName = schema.Fn(Common.Schema.AccountStatusManagement.Fields.BillingAccountGUID)
 
         returnValue.Displays.InsertUpdate = "AccountStatusManagement.InsertUpdate"
         returnValue.Displays.List = "AccountStatusManagement.List"
@@ -59,7 +59,7 @@ Public Class AccountStatusManagement : Inherits DAOBase
         Dim dr As DataRow = dt.Rows(0)
         Dim isChangeApplied As Boolean = False
 
-        Dim billingAcctGuid As Guid = Utilities.GuidHelper.ObjectToGuid(dr(schema.Fn(Common.Schema.AccountStatusManagement.Fields.billing_account_guid)))
+        Dim billingAcctGuid As Guid = Utilities.GuidHelper.ObjectToGuid(dr(schema.Fn(Common.Schema.AccountStatusManagement.Fields.BillingAccountGUID)))
         Dim fieldDateRequested As Date = CType(dr(schema.Fn(Common.Schema.AccountStatusManagement.Fields.date_requested)), Date)
         Dim lastAcctBillDate = GetLastAccountBillDate(billingAcctGuid)
         ' An account that was never billed has no last bill date and is never refused here. A

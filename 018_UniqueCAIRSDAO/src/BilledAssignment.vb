@@ -20,11 +20,11 @@ Public Class BilledAssignment
     Private Shared m_actionClass As Common.Actions.BilledAssignment
     Private schBAS As New Schema.BilledAssignment
     Private fldGUID As String = schBAS.Fn(Schema.BilledAssignment.Fields.GUID)
-    Private fldParentGUID As String = schBAS.Fn(Schema.BilledAssignment.Fields.BilledAssignmentParentGUID)
-    Private fldName As String = schBAS.Fn(Schema.BilledAssignment.Fields.Name)
-    Private fldType As String = schBAS.Fn(Schema.BilledAssignment.Fields.BasType)
-    Private fldInstDate As String = schBAS.Fn(Schema.BilledAssignment.Fields.InstallDate)
-    Private fldDeleteDate As String = schBAS.Fn(Schema.BilledAssignment.Fields.DeleteDate)
+    Private fldParentGUID As String = schBAS.Fn(Schema.BilledAssignment.Fields.ParentGUID)
+    Private fldName As String = schBAS.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
+    Private fldType As String = schBAS.Fn(Schema.BilledAssignment.Fields.Item_Type)
+    Private fldInstDate As String = schBAS.Fn(Schema.BilledAssignment.Fields.Install_Date)
+    Private fldDeleteDate As String = schBAS.Fn(Schema.BilledAssignment.Fields.Delete_Date)
 
     Public Sub New()
         MyBase.New(Settings)

@@ -27,7 +27,7 @@ Public Class WorkCenter
     End Sub
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As DAOBaseHelper = New DAOBaseHelper("Work Center")
-        daoSettings.PrimarySortField = Schema.WorkCenter.Fields.Name.ToString
+        daoSettings.PrimarySortField = Schema.WorkCenter.Fields.Work_Center_Name.ToString
         daoSettings.SourceSchema = New Schema.WorkCenter
         With daoSettings.Actions
             .SelectKey = Common.Actions.WorkCenter.Select
@@ -361,8 +361,8 @@ Public Class WorkFlowCustomField
         Dim daoSettings As New DAOBaseHelper(New Actions.WorkFlowCustomField(), "Work Flow Custom Field")
         daoSettings.SourceSchema = New Schema.WorkFlowCustomField
         ' Custom fields are listed by field type, then by sequence within each type.
-        daoSettings.PrimarySortField = Schema.WorkFlowCustomField.Fields.FieldType.ToString
-        daoSettings.SecondarySortField = Schema.WorkFlowCustomField.Fields.Sequence.ToString
+        daoSettings.PrimarySortField = Schema.WorkFlowCustomField.Fields.Field_Type.ToString
+        daoSettings.SecondarySortField = Schema.WorkFlowCustomField.Fields.Field_Name.ToString
         With daoSettings.Displays
             .InsertUpdate = Common.Display.Keys.WorkFlowCustomField.InsertUpdate
             .List = Common.Display.Keys.WorkFlowCustomField.List

@@ -51,16 +51,16 @@ Public Class CallRecord
 #Region "Duplicate"
     Private schDuplicate As New Schema.DuplicateCall
     Private fldTopGUID As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.TopGUID)
-    Private fldPrjGUID As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.PrjGUID)
-    Private fldCurrGUID As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.CurrGUID)
-    Private fldStatus As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.Status)
-    Private fldShouldGo As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.ShouldGo)
+    Private fldPrjGUID As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.projectGUID)
+    Private fldCurrGUID As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.currentGUID)
+    Private fldStatus As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.BillProcessed)
+    Private fldShouldGo As String = schDuplicate.Fn(Schema.DuplicateCall.Fields.shouldDelete)
     Private Shared CallDuplicateArray() As Guid
     Private Const duplicate_Quantity As Integer = 4999
     Private Const duplicateSet_Quantity As Integer = 19999
     Private schDuplicatePrj As New Schema.DuplicateCallProject
-    Private fldDupPrjGUID As String = schDuplicatePrj.Fn(Schema.DuplicateCallProject.Fields.PrjGUID)
-    Private fldDupPrjStart As String = schDuplicatePrj.Fn(Schema.DuplicateCallProject.Fields.PrjStart)
+    Private fldDupPrjGUID As String = schDuplicatePrj.Fn(Schema.DuplicateCallProject.Fields.GUID)
+    Private fldDupPrjStart As String = schDuplicatePrj.Fn(Schema.DuplicateCallProject.Fields.Project_Start_Date)
 #End Region
 
     Public Sub ProcessRequest(ByVal p_modelState As Utilities.ModelState, ByVal p_privileges As Privileges) Implements IDAOHandler.ProcessRequest

@@ -33,7 +33,7 @@ Public Class CellPhone : Inherits DAOBase
         rVal.BilledAssignmentAssocSchema = bilAsscSch
         ' The billed assignment is keyed by telephone number plus site GUID. DoDelete passes
         ' the same pair to BillingEndDateManager.
-        rVal.BilledAssignmentPrimaryNameField = cellPhoneSchema.Fn(CellPhoneMain.Fields.TelephoneNumber, False)
+        rVal.BilledAssignmentPrimaryNameField = cellPhoneSchema.Fn(CellPhoneMain.Fields.Telephone_Number, False)
         rVal.BilledAssignmentSiteNameField = cellPhoneSchema.Fn(CellPhoneMain.Fields.SiteGUID, False)
         rVal.UseBilledAssignmentSchemaForDeleteOnly = True
 

@@ -9,7 +9,7 @@ Public Class ClassOfServiceName : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper(New Common.Actions.ClassOfServiceName, "Class of Service Name")
-        result.PrimarySortField = Common.Schema.ClassOfServiceName.Fields.Name.ToString
+        result.PrimarySortField = Common.Schema.ClassOfServiceName.Fields.Class_Of_Service_Name.ToString
         result.SourceSchema = New Common.Schema.ClassOfServiceName
         result.Displays.InsertUpdate = "ClassOfServiceName.InsertUpdate"
         result.Displays.List = "ClassOfServiceName.InsertUpdate"

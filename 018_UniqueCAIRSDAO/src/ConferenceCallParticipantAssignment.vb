@@ -24,7 +24,7 @@ Public Class ConferenceCallParticipantAssignment
         Settings.Displays.InsertUpdate = "ConferenceCallParticipantAssignment.InsertUpdate"
         Settings.Displays.ListClass = m_actionClass.DisplayList
         Settings.UpdateActionAllowsAllChanges = True
-        Settings.ParentGuidFieldName = Schema.ConferenceCallParticipantAssignment.Fields.ConferenceGUID.ToString()
+        Settings.ParentGuidFieldName = Schema.ConferenceCallParticipantAssignment.Fields.Conference_Call_Detail_GUID.ToString()
     End Function
 #End Region
 

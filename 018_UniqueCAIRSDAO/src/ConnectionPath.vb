@@ -23,7 +23,7 @@ Public Class ConnectionPath
 	Private Shared Function Settings() As DAOBase.DAOBaseHelper
 		Dim baseSettings As New DAOBase.DAOBaseHelper(New CAIRS.Common.Actions.ConnectionPath, "Connection Path")
 		' Paths are children of a connection group and list in SeqNo order by default.
-		baseSettings.ParentGuidFieldName = Schema.ConnectionPath.Fields.Guid_ConnectionGroup.ToString
+		baseSettings.ParentGuidFieldName = Schema.ConnectionPath.Fields.ConnectionGroupGUID.ToString
 		baseSettings.PrimarySortField = Schema.ConnectionPath.Fields.SeqNo.ToString
 		baseSettings.SourceSchema = New Schema.ConnectionPath
 
@@ -294,7 +294,7 @@ Public Class ConnectionPath
 		' With no paths in the group MIN returns NULL, and CInt on DBNull throws
 		' InvalidCastException.
 		builder.AddRawSQLText("SELECT MIN(" & fn_SeqNo & ") FROM ConnectionPath WHERE ")
-		builder.AddSQLExpression(schPath.Fn(Schema.ConnectionPath.Fields.Guid_ConnectionGroup, False), "=", pathGuid, DbType.Guid)
+		builder.AddSQLExpression(schPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False), "=", pathGuid, DbType.Guid)
 
 		Dim value As Object = dbHelper.DB.ExecuteScalar(builder.BuildDbCommand(True))
 		p_modelState.HashTable("Data") = CInt(value)
@@ -310,7 +310,7 @@ Public Class ConnectionPath
 		' With no paths in the group MAX returns NULL, and CInt on DBNull throws
 		' InvalidCastException.
 		builder.AddRawSQLText("SELECT MAX(" & fn_SeqNo & ") FROM ConnectionPath WHERE ")
-		builder.AddSQLExpression(schPath.Fn(Schema.ConnectionPath.Fields.Guid_ConnectionGroup, False), "=", pathGuid, DbType.Guid)
+		builder.AddSQLExpression(schPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False), "=", pathGuid, DbType.Guid)
 
 		Dim value As Object = dbHelper.DB.ExecuteScalar(builder.BuildDbCommand(True))
 		p_modelState.HashTable("Data") = CInt(value)
@@ -434,7 +434,7 @@ Public Class ConnectionPath
 			If Not positionHashtable.Contains(i) Then
 				Dim newRow As DataRow = pathRangeDataTable.NewRow()
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid, False))) = Guid.NewGuid()
-				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid_ConnectionGroup, False))) = connectionGroupGuid
+				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False))) = connectionGroupGuid
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False))) = i
 				' Template values are copied after the key columns, so any non-null key column
 				' in the template row replaces the value set above.
@@ -461,7 +461,7 @@ Public Class ConnectionPath
 		' Passing the master dataset on is what limits this list to the range.
 		' DoList_WithSearch sees the range view table in it and adds the SeqNo bounds; without
 		' it every path in the group would come back.
-		DoList(listModelState, m_settings.Displays.InsertUpdate, schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid_ConnectionGroup, False), Nothing)
+		DoList(listModelState, m_settings.Displays.InsertUpdate, schConnectionPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False), Nothing)
 
 		Return CType(listModelState.HashTable.Item("DataSet"), DataSet)
 	End Function

@@ -48,7 +48,7 @@ Public Class WorkFlowTemplate : Inherits DAOBase
         Dim rval As New DAOBaseHelper(New Common.Actions.WorkFlowTemplate, "Work Flow Template")
         ' The sort field is the enum member name as text, so it depends on that name matching the
         ' column.
-        rval.PrimarySortField = Common.Schema.WorkFlowTemplate.Fields.Title.ToString
+        rval.PrimarySortField = Common.Schema.WorkFlowTemplate.Fields.Work_Center_Template.ToString
         rval.SourceSchema = New Common.Schema.WorkFlowTemplate
         ' The template shares the WorkBasket display keys, so a change to those displays also
         ' applies here.
@@ -83,12 +83,12 @@ Public Class WorkFlowTemplateFields : Inherits DAOBase
     End Sub
     Private Shared Function Settings() As DAOBaseHelper
         Dim rval As New DAOBaseHelper(New Common.Actions.WorkFlowTemplateFields, "Work Basket Field")
-        ' The same ordering applies as for template components: grouped by collection, then by
-        ' ProcessOrder.
-        rval.PrimarySortField = Common.Schema.WorkFlowTemplateFields.Fields.WorkFlowCollectionGUID.ToString()
-        rval.SecondarySortField = Common.Schema.WorkFlowTemplateFields.Fields.ProcessOrder.ToString()
+        ' The same ordering applies as for template components: grouped by template, then by
+        ' Sort_Order.
+        rval.PrimarySortField = Common.Schema.WorkFlowTemplateFields.Fields.WorkFlowTemplateGUID.ToString()
+        rval.SecondarySortField = Common.Schema.WorkFlowTemplateFields.Fields.Sort_Order.ToString()
         rval.SourceSchema = New Common.Schema.WorkFlowTemplateFields
-        rval.ParentGuidFieldName = Common.Schema.WorkFlowTemplateFields.Fields.WorkFlowCollectionGUID.ToString()
+        rval.ParentGuidFieldName = Common.Schema.WorkFlowTemplateFields.Fields.WorkFlowTemplateGUID.ToString()
         rval.Displays.InsertUpdate = "WorkFlowTemplateFields.InsertUpdate"
         rval.Displays.List = "WorkFlowTemplateFields.List"
         Return rval

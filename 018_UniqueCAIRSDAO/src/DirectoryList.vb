@@ -9,10 +9,9 @@ Public Class DirectoryList
 
         Dim base As New DAOBase.DAOBaseHelper(New Common.Actions.DirectoryList, "DirectoryList")
 
-        ' Sorting uses the view's OrderBy1 column, then OrderBy2, rather than named display
-        ' columns.
-        base.PrimarySortField = CType(Common.Schema.View.DirectoryList.Fields.OrderBy1, Common.Schema.View.DirectoryList.Fields).ToString
-        base.SecondarySortField = CType(Common.Schema.View.DirectoryList.Fields.OrderBy2, Common.Schema.View.DirectoryList.Fields).ToString
+        ' Sorting is by last name, then first name.
+        base.PrimarySortField = Common.Schema.View.DirectoryList.Fields.Last_Name.ToString
+        base.SecondarySortField = Common.Schema.View.DirectoryList.Fields.First_Name.ToString
 
         base.SourceSchema = New Common.Schema.View.DirectoryList
 

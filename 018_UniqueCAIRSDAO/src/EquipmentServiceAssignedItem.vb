@@ -19,7 +19,7 @@ Public Class EquipmentServiceAssignedItem
     Private schBAS As New Schema.BilledAssignment
     Private fldGUID As String = schBAS.Fn(Schema.BilledAssignment.Fields.GUID)
     Private fldParentGUID As String = schBAS.Fn(Schema.BilledAssignment.Fields.ParentGUID)
-    Private fldName As String = schBAS.Fn(Schema.BilledAssignment.Fields.Name)
+    Private fldName As String = schBAS.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
     Private fldType As String = schBAS.Fn(Schema.BilledAssignment.Fields.ITEM_TYPE)
     Private fldInstDate As String = schBAS.Fn(Schema.BilledAssignment.Fields.INSTALL_DATE)
     Private fldDelDate As String = schBAS.Fn(Schema.BilledAssignment.Fields.DELETE_DATE)
@@ -254,7 +254,7 @@ Public Class EquipmentServiceAssignedItem
         With dtEquipAssigned.Columns(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID))
             ' The billed assignment GUID column is shown under the billed assignment name caption,
             ' because it is displayed as a dropdown.
-            .Caption = Utilities.StringManip.FormatVariableNameForDisplay(schemaBAS.Fn(Schema.BilledAssignment.Fields.Name))
+            .Caption = Utilities.StringManip.FormatVariableNameForDisplay(schemaBAS.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name))
         End With
 
         CAIRS.Common.Display.Properties.ColumnIsDropdown(dtEquipAssigned.Columns(schemaEQIAS.Fn(Schema.EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID))) = True
@@ -1555,7 +1555,7 @@ Public Class EquipmentServiceAssignedItem
                             ' Modified, so DoUpdateWithoutDisplay saves it. countUpdateFrom is the
                             ' new row's index.
                             updateTable.ImportRow(updatedRecord)
-                            updateTable.Rows(countUpdateFrom).Item(schBAS.Fn(Schema.BilledAssignment.Fields.Name)) = dirNumber
+                            updateTable.Rows(countUpdateFrom).Item(schBAS.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)) = dirNumber
                         End If
                     End If
                 End If

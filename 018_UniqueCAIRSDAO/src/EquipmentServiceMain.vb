@@ -36,7 +36,7 @@ Public Class EquipmentServiceMain
 
         Dim mainSchema As New Common.Schema.EquipmentServiceMain
 
-        ih.PrimarySortField = mainSchema.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceName, False)
+        ih.PrimarySortField = mainSchema.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)
         ih.SourceSchema = mainSchema
         Return ih
 

@@ -22,7 +22,7 @@ Public Class NumberPlan
     Private Shared Function Settings() As DAOBaseHelper
         Dim o As New DAOBaseHelper("Number Plan", DAOBaseHelper.Options.IncludeSiteAssociation)
 
-        o.PrimarySortField = Schema.NumberPlanMain.Fields.NumberPlanName.ToString
+        o.PrimarySortField = Schema.NumberPlanMain.Fields.Number_Plan_Name.ToString
         o.SourceSchema = New Schema.NumberPlanMain
 
         o.Actions.SelectKey = "NumberPlan.SELECT"
@@ -122,7 +122,7 @@ Public Class NumberPlan
     ''' </summary>
     Private Sub Do_ListBasic(ByVal p_modelState As ModelState)
         Dim numberPlanSchema As New Schema.NumberPlanMain
-        Dim ordinalName As String = numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.NumberPlanName)
+        Dim ordinalName As String = numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.Number_Plan_Name)
         Dim helper As New DAOHelper
         Dim builder As New DAOHelper.DAOCommandBuilder(helper)
         Dim sort As New List(Of SortItem)

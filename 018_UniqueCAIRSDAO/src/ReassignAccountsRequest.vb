@@ -44,7 +44,7 @@ Public Class ReassignAccountsRequest
         mySettings.SourceSchema = New BilledAssignmentAccountsReassignRequest
         ' Newest-first order is for the list display. The service reads pending requests
         ' oldest-first.
-        mySettings.PrimarySortField = BilledAssignmentAccountsReassignRequest.Fields.RequestDate.ToString & " DESC"
+        mySettings.PrimarySortField = BilledAssignmentAccountsReassignRequest.Fields.Date_time.ToString & " DESC"
         mySettings.Actions.ListKey = "ReassignAccountsRequest.LIST"
         mySettings.Displays.List = "ReassignAccountsRequest.List"
         Return mySettings
@@ -126,7 +126,7 @@ Public Class ReassignAccountsRequest
     End Sub
 
     ''' <summary>
-    ''' Pending means Status equals notApplicable. Ascending RequestDate processes requests in the
+    ''' Pending means Status equals notApplicable. Ascending Date_time processes requests in the
     ''' order they arrived.
     ''' </summary>
     Private Function ReassignAccountsFromService_GetReassignRequests() As DataTable
@@ -138,7 +138,7 @@ Public Class ReassignAccountsRequest
             .AddRawSQLText(" WHERE ")
             .AddSQLExpression(schBilledAssignmentAccountsReassignRequest.Fn(BilledAssignmentAccountsReassignRequest.Fields.Status), "=", DTO.Table.SwitchRequest.ProcessStatus.NotExecuted, System.Data.DbType.Byte)
             .AddRawSQLText(" ORDER BY ")
-            .AddRawSQLText(schBilledAssignmentAccountsReassignRequest.Fn(BilledAssignmentAccountsReassignRequest.Fields.RequestDate))
+            .AddRawSQLText(schBilledAssignmentAccountsReassignRequest.Fn(BilledAssignmentAccountsReassignRequest.Fields.Date_time))
             Using cmd As DbCommand = .BuildDbCommand(True)
                 ReassignAccountsFromService_GetReassignRequests = daoHelper.FillDataTable(cmd, schBilledAssignmentAccountsReassignRequest.TableName)
             End Using

@@ -24,9 +24,9 @@ Public Class SetNotes
         m_actionClass = New Unique.CAIRS.Common.Actions.SetNotes
         Dim helper = New DAOBaseHelper(m_actionClass, "Set Notes")
         Dim myScheam As New Unique.CAIRS.Common.Schema.SetNotes
-        ' Notes are tied to their configuration set through the ConfigurationGUID field, which
+        ' Notes are tied to their configuration set through the SetMainGUID field, which
         ' serves as the parent key.
-        helper.ParentGuidFieldName = myScheam.Fn(Unique.CAIRS.Common.Schema.SetNotes.Fields.ConfigurationGUID, False)
+        helper.ParentGuidFieldName = myScheam.Fn(Unique.CAIRS.Common.Schema.SetNotes.Fields.SetMainGUID, False)
         helper.SourceSchema = myScheam
         helper.Displays.InsertUpdate = "SetNotes.InsertUpdate"
         helper.Displays.List = "SetNotes.List"

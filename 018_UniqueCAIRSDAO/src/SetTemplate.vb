@@ -23,7 +23,7 @@ Public Class SetTemplate
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
 
         Dim retSettings As New DAOBase.DAOBaseHelper(New Common.Actions.SetTemplate(), "SetTemplate")
-        retSettings.PrimarySortField = Common.Schema.SetTemplate.Fields.TemplateGUID.ToString
+        retSettings.PrimarySortField = Common.Schema.SetTemplate.Fields.Template_Name.ToString
         retSettings.SourceSchema = New Common.Schema.SetTemplate
         retSettings.Displays.InsertUpdate = "SetTemplate.InsertUpdate"
         retSettings.Displays.List = "SetTemplate.List"

@@ -23,7 +23,7 @@ Public Class SwitchClassOfService
   Private Shared Function Settings() As DAOBaseHelper
     Dim m_settings As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchClassOfService, "Switch Class of Service")
     With m_settings
-      .PrimarySortField = Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Name.ToString
+      .PrimarySortField = Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString
       .ParentGuidFieldName = Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.SwitchGUID.ToString
       .SourceSchema = New Unique.CAIRS.Common.Schema.SwitchClassOfService
       .Displays.InsertUpdate = "SwitchClassOfService.InsertUpdate"

@@ -33,7 +33,7 @@ Public Class SwitchFeaturesDetailed
             .Displays.InsertUpdate = "SwitchFeaturesDetailed.InsertUpdate"
             .Displays.List = "SwitchFeaturesDetailed.List"
 
-            .PrimarySortField = mySchema.Fn(Schema.View.SwitchFeaturesDetailed.Fields.FeatureName)
+            .PrimarySortField = mySchema.Fn(Schema.View.SwitchFeaturesDetailed.Fields.Feature_Name)
 
         End With
 

@@ -20,10 +20,10 @@ Public Class SwitchScriptParameter
             .Actions.InsertBeginKey = "SwitchScriptParameter.INSERT.BEGIN"
             .Displays.InsertUpdate = "SwitchScriptParameter.InsertUpdate"
             .Displays.List = "SwitchScriptParameter.List"
-            ' List results are tied to their parent script through SwitchScriptMainGuid and
-            ' sorted by Description.
-            .ParentGuidFieldName = schema.Fn(Common.Schema.SwitchScriptParameter.Fields.SwitchScriptMainGuid, False)
-            .PrimarySortField = schema.Fn(Common.Schema.SwitchScriptParameter.Fields.Description, False)
+            ' List results are tied to their parent script through ScriptGUID and
+            ' sorted by Parameter_Display_Name.
+            .ParentGuidFieldName = schema.Fn(Common.Schema.SwitchScriptParameter.Fields.ScriptGUID, False)
+            .PrimarySortField = schema.Fn(Common.Schema.SwitchScriptParameter.Fields.Parameter_Display_Name, False)
 
         End With
         Return _settings
@@ -49,7 +49,7 @@ Public Class SwitchScriptParameter
         ' example, three selected scripts give three clauses.
         Dim grpSrch As New Utilities.Search.Group(Utilities.Search.SearchOperator.[OR])
         For Each row As DataRow In dtSwitchScriptMain.Rows
-            grpSrch.AddItemToSearch(New Utilities.Search.Item(Common.Schema.SwitchScriptParameter.Fields.SwitchScriptMainGuid.ToString, "=", row(Common.Schema.SwitchScriptMain.Fields.GetGuid.ToString), DbType.Guid))
+            grpSrch.AddItemToSearch(New Utilities.Search.Item(Common.Schema.SwitchScriptParameter.Fields.ScriptGUID.ToString, "=", row(Common.Schema.SwitchScriptMain.Fields.GUID.ToString), DbType.Guid))
         Next
         Dim dsList As DataSet = DoList_WithSearch(modState, grpSrch)
         ' Hashtable.Add throws if the state already holds a "DataSet" entry.

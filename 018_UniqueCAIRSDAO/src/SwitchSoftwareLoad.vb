@@ -26,7 +26,7 @@ Public Class SwitchSoftwareLoad
         sett = New DAOBaseHelper(x, ACTION_KEY)
         sett.SourceSchema = New Unique.CAIRS.Common.Schema.SwitchSoftwareLoad()
 
-        sett.PrimarySortField = Common.Schema.SwitchSoftwareLoad.Fields.SSL_Type.ToString()
+        sett.PrimarySortField = Common.Schema.SwitchSoftwareLoad.Fields.Switch_Type.ToString()
 
         sett.Displays.InsertUpdate = DISPLAY_KEYS_LIST
         sett.Displays.List = DISPLAY_KEYS_LIST
@@ -54,7 +54,7 @@ Public Class SwitchSoftwareLoad
         Dim srch As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[And])
 
         ' "SwitchType" is bound as Int32, so it must hold a value convertible to an integer.
-        srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.SwitchSoftwareLoad.Fields.SSL_Type.ToString(), "=", modState.HashTable("SwitchType"), System.Data.DbType.Int32, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.SwitchSoftwareLoad.Fields.Switch_Type.ToString(), "=", modState.HashTable("SwitchType"), System.Data.DbType.Int32, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
         Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(modState, srch)
         modState.HashTable.Add("DataSet", ds)
     End Sub

@@ -17,7 +17,7 @@ Public Class SwitchSyncProject
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New CAIRS.Common.Actions.SwitchSyncProject, "SwitchSyncProject")
 
-        helper.PrimarySortField = Schema.SwitchSyncProject.Fields.Script.ToString
+        helper.PrimarySortField = Schema.SwitchSyncProject.Fields.ScriptGUID.ToString
         helper.SourceSchema = New Schema.SwitchSyncProject
         helper.ParentGuidFieldName = Schema.SwitchSyncProject.Fields.RevisionProcessSearch.ToString
         helper.Displays.InsertUpdate = "SwitchSyncProject.InsertUpdate"

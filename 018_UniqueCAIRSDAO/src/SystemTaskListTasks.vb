@@ -22,7 +22,7 @@ Public Class SystemTaskListTasks
         p.PrimarySortField = Common.Schema.SystemTaskListTasks.Fields.ActionName.ToString
         p.SourceSchema = New Common.Schema.SystemTaskListTasks
         p.Displays.List = "SystemTaskListTasks.List"
-        p.ParentGuidFieldName = Common.Schema.SystemTaskListTasks.Fields.GroupGUID.ToString
+        p.ParentGuidFieldName = Common.Schema.SystemTaskListTasks.Fields.TaskGroupGUID.ToString
         Return (p)
     End Function
 

@@ -20,10 +20,10 @@ Public Class TdmToVoipConversionLogSession
                                                              "TdmToVoipConversionLogSession")
         settingsVal.Displays.InsertUpdate = "TdmToVoipProjectConversionLogSession.InsertUpdate"
         settingsVal.Displays.List = "TdmToVoipProjectConversionLogSession.List"
-        settingsVal.ParentGuidFieldName = TDMToVoipProjectLogSession.Fields.TdmToVoipProjectGuid.ToString()
-        ' VersionId is sorted descending and DoList formats it as a date-time, so the latest
+        settingsVal.ParentGuidFieldName = TDMToVoipProjectLogSession.Fields.ProjectGuid.ToString()
+        ' Session_Date is sorted descending and DoList formats it as a date-time, so the latest
         ' session comes first.
-        settingsVal.PrimarySortField = TDMToVoipProjectLogSession.Fields.VersionId.ToString() & " DESC"
+        settingsVal.PrimarySortField = TDMToVoipProjectLogSession.Fields.Session_Date.ToString() & " DESC"
         settingsVal.SourceSchema = New TDMToVoipProjectLogSession()
         Return settingsVal
     End Function
@@ -35,9 +35,9 @@ Public Class TdmToVoipConversionLogSession
         MyBase.DoList(ms)
         Dim dt As DataTable = CType(ms.HashTable("DataSet"), DataSet).Tables(0)
         Dim sessionSchema = New TDMToVoipProjectLogSession()
-        ' Only the first table of the DataSet is touched, and only its VersionId column is
+        ' Only the first table of the DataSet is touched, and only its Session_Date column is
         ' reformatted.
-        Common.Display.Properties.ColumnDataFormat(dt.Columns(sessionSchema.Fn(TDMToVoipProjectLogSession.Fields.VersionId, False))) = DataFormat.DateAndTime
+        Common.Display.Properties.ColumnDataFormat(dt.Columns(sessionSchema.Fn(TDMToVoipProjectLogSession.Fields.Session_Date, False))) = DataFormat.DateAndTime
     End Sub
 
 End Class
@@ -59,8 +59,8 @@ Public Class TdmToVoipConversionLogItems
                                                              "TdmToVoipConversionLogItems")
         settingsVal.Displays.InsertUpdate = "TdmToVoipProjectConversionLogItems.InsertUpdate"
         settingsVal.Displays.List = "TdmToVoipProjectConversionLogItems.List"
-        settingsVal.ParentGuidFieldName = TDMToVoipProjectLogItems.Fields.TdmToVoipProjectGuid.ToString()
-        settingsVal.PrimarySortField = TDMToVoipProjectLogItems.Fields.NewTdmOrVoipNumber.ToString()
+        settingsVal.ParentGuidFieldName = TDMToVoipProjectLogItems.Fields.SessionGuid.ToString()
+        settingsVal.PrimarySortField = TDMToVoipProjectLogItems.Fields.New_Number.ToString()
         settingsVal.SourceSchema = New TDMToVoipProjectLogItems()
         Return settingsVal
     End Function

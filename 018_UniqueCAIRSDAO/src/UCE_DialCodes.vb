@@ -1,8 +1,8 @@
 Imports Unique.CAIRS.Common.Schema
 
 ''' <summary>
-''' Dial codes sort by their code. ParentGuidFieldName links each code to its exchange rate, so a
-''' code is always handled under one exchange rate row.
+''' Dial codes sort by their code. ParentGuidFieldName links each code to its dial codes group, so a
+''' code is always handled under one dial codes group row.
 ''' </summary>
 Public Class UCE_DialCodes : Inherits DAOBase
     Public Sub New()
@@ -11,12 +11,12 @@ Public Class UCE_DialCodes : Inherits DAOBase
     Private Shared Function GetSettings() As DAOBaseHelper
         Dim rVal As New DAOBaseHelper(New Common.Actions.UCE_DialCodes, "Dial Codes")
         rVal.SourceSchema = New Common.Schema.UCE_DialCodes
-        rVal.PrimarySortField = Common.Schema.UCE_DialCodes.Fields.ExtCode.ToString
+        rVal.PrimarySortField = Common.Schema.UCE_DialCodes.Fields.Code.ToString
         rVal.Displays.InsertUpdate = "UCE_DialCodes.InsertUpdate"
         rVal.Displays.List = "UCE_DialCodes.List"
-        ' The parent link is the exchange rate GUID, so child lists are filtered by the selected
-        ' exchange rate.
-        rVal.ParentGuidFieldName = Common.Schema.UCE_DialCodes.Fields.ExchangeRateGUID.ToString
+        ' The parent link is the dial codes group GUID, so child lists are filtered by the selected
+        ' dial codes group.
+        rVal.ParentGuidFieldName = Common.Schema.UCE_DialCodes.Fields.DialCodesGroupGUID.ToString
         Return rVal
     End Function
 
@@ -29,7 +29,7 @@ Public Class UCE_DialCodesGroup : Inherits DAOBase
     Private Shared Function GetSettings() As DAOBaseHelper
         Dim rVal As New DAOBaseHelper(New Common.Actions.UCE_DialCodesGroup, "Dial Codes Group")
         rVal.SourceSchema = New Common.Schema.UCE_DialCodesGroup
-        rVal.PrimarySortField = Common.Schema.UCE_DialCodesGroup.Fields.Name.ToString
+        rVal.PrimarySortField = Common.Schema.UCE_DialCodesGroup.Fields.Dial_Codes_Group.ToString
         rVal.Displays.InsertUpdate = "UCE_DialCodesGroup.InsertUpdate"
         rVal.Displays.List = "UCE_DialCodesGroup.List"
         Return rVal
@@ -46,12 +46,12 @@ Public Class UCE_ExchangeRate : Inherits DAOBase
         rVal.SourceSchema = New Common.Schema.UCE_ExchangeRate
         ' Appending " DESC" sorts the newest effective date first. Removing it would put the
         ' oldest rate at the top.
-        rVal.PrimarySortField = Common.Schema.UCE_ExchangeRate.Fields.EffectiveFromDate.ToString & " DESC"
+        rVal.PrimarySortField = Common.Schema.UCE_ExchangeRate.Fields.Conversion_Date.ToString & " DESC"
         rVal.Displays.InsertUpdate = "UCE_ExchangeRate.InsertUpdate"
         rVal.Displays.List = "UCE_ExchangeRate.List"
         ' Exchange rates belong to a dial codes group, giving the chain group, then exchange rate,
         ' then dial codes and rates.
-        rVal.ParentGuidFieldName = Common.Schema.UCE_ExchangeRate.Fields.DialCodesGroupGUID.ToString
+        rVal.ParentGuidFieldName = Common.Schema.UCE_ExchangeRate.Fields.CallPricingGroupGUID.ToString
         Return rVal
     End Function
 
@@ -83,7 +83,7 @@ Public Class UCE_RateType : Inherits DAOBase
         ' The schema class here is the plural UCE_RateTypes, while the action and display keys use
         ' the singular name.
         rVal.SourceSchema = New UCE_RateTypes
-        rVal.PrimarySortField = UCE_RateTypes.Fields.ExtRateType.ToString
+        rVal.PrimarySortField = UCE_RateTypes.Fields.Rate_Type.ToString
         rVal.Displays.InsertUpdate = "UCE_RateType.InsertUpdate"
         rVal.Displays.List = "UCE_RateType.List"
         Return rVal

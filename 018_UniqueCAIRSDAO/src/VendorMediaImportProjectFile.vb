@@ -144,7 +144,7 @@ Public Class VendorMediaImportProjectFile
     Private fldCallDura As String = schCallRecord.Fn(Schema.CallRecord.Fields.Duration)
     Private m_fldCallExtension As String = schCallRecord.Fn(Schema.CallRecord.Fields.Extension)
     Private schTypeMapping As New Schema.VendorMediaImportTemplateCallType
-    Private fldImpCallType As String = schTypeMapping.Fn(Schema.VendorMediaImportTemplateCallType.Fields.ImportedCallType)
+    Private fldImpCallType As String = schTypeMapping.Fn(Schema.VendorMediaImportTemplateCallType.Fields.Imported_Call_Type)
     Private fldCallTypeGUID As String = schTypeMapping.Fn(Schema.VendorMediaImportTemplateCallType.Fields.CallTypeGUID)
 
     ' Nested NumberPlanListing 
@@ -153,20 +153,20 @@ Public Class VendorMediaImportProjectFile
 
     ' Nested EquipmentService for billable cost table  
     Private schBillable As New Schema.EquipmentServiceMain
-    Private fldEquipName As String = schBillable.Fn(Schema.EquipmentServiceMain.Fields.EquipmentorServiceName)
-    Private fldVendEquipName As String = schBillable.Fn(Schema.EquipmentServiceMain.Fields.VendorEquipmentName)
+    Private fldEquipName As String = schBillable.Fn(Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name)
+    Private fldVendEquipName As String = schBillable.Fn(Schema.EquipmentServiceMain.Fields.Vendor_Equipment_Name)
     Private Vendor_Equip_Name As String = fldVendEquipName
-    Private OneTime_Cost As String = schBillable.Fn(Schema.EquipmentServiceMain.Fields.OneTimeCost)
+    Private OneTime_Cost As String = schBillable.Fn(Schema.EquipmentServiceMain.Fields.One_Time_Cost)
 
     ' Nested VendorMediaImportProjectFile class for accessing fields and tablename 
     Private schPrjFile As New Schema.VendorMediaImportProjectFile
     Private fldFileGUID As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.GUID)
     Private fldGrpGUID As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportProjectGroupGUID)
     Private fldFileStatus As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Status)
-    Private fldImportDate As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.ImportDate)
-    Private fldFileCost As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Cost)
-    Private fldImpCnt As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.ImportCount)
-    Private fldFailCnt As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.FailCount)
+    Private fldImportDate As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Import_Date)
+    Private fldFileCost As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Total_Cost)
+    Private fldImpCnt As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Record_Import_Count)
+    Private fldFailCnt As String = schPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Import_Fail_Count)
 
     ' Nested VendorMediaImportProjectGroup class for accessing fields and tablename 
     Private schPrjGroup As New Schema.VendorMediaImportProjectGroup
@@ -188,21 +188,21 @@ Public Class VendorMediaImportProjectFile
     ' Nested VendorMediaImportProjectFileRawDataRow class for accessing fields and tablename 
     Private schRawDataRow As New Schema.VendorMediaImportProjectFileRawDataRow
     Private fldRawGUID As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.GUID)
-    Private fldRawRowNum As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.RawRowNumber)
-    Private fldRawRowData As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Raw_Row_Data)
-    Private fldRawProcessed As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Processed)
-    Private fldRawImportGUID As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.VendorMediaImportProjectGroupGUID)
-    Private fldRawFileGUID As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.VendorMediaImportGUID)
-    Private fldFailedStatus As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.FailedStatus)
+    Private fldRawRowNum As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Row_Number)
+    Private fldRawRowData As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Row_Data)
+    Private fldRawProcessed As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Import_Processed)
+    Private fldRawImportGUID As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Import_Group_GUID)
+    Private fldRawFileGUID As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.VendorMediaImportProjectFileGUID)
+    Private fldFailedStatus As String = schRawDataRow.Fn(Schema.VendorMediaImportProjectFileRawDataRow.Fields.Failed_Status)
 
     ' Nested VendorMediaImportTemplateColumn class for accessing fields and tablename 
     Private schTmpColumn As New Schema.VendorMediaImportTemplateColumn
-    Private fldColIndex As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.ColumnIndex)
-    Private fldRelColName As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.CairsRelatedColumnName)
-    Private fldImpColName As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.ImportedColumnName)
-    Private fldBCostType As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.BillableCostTypeGUID)
-    Private fldBillCost As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.BillableCostGUID)
-    Private fldBillItem As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.BillableItemGUID)
+    Private fldColIndex As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.Import_Column_Index)
+    Private fldRelColName As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.Related_Column_Name)
+    Private fldImpColName As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.Import_Column_Name)
+    Private fldBCostType As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceTypeGUID)
+    Private fldBillCost As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceMainGUID)
+    Private fldBillItem As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceItemGUID)
     Private fldMask As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.Mask)
     Private fldTempColGUID As String = schTmpColumn.Fn(Schema.VendorMediaImportTemplateColumn.Fields.VendorMediaImportTemplateGUID)
 

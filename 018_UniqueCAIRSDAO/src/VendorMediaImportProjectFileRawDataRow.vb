@@ -17,7 +17,7 @@ Public Class VendorMediaImportProjectFileRawDataRow
 
       m_actionClass = New Common.Actions.VendorMediaImportProjectFileRawDataRow
       Settings = New DAOBase.DAOBaseHelper(m_actionClass, "UserDescription")
-      Settings.ParentGuidFieldName = Common.Schema.VendorMediaImportProjectFileRawDataRow.Fields.PROJECT_GUID.ToString
+      Settings.ParentGuidFieldName = Common.Schema.VendorMediaImportProjectFileRawDataRow.Fields.Import_Group_GUID.ToString
       Settings.SourceSchema = New Common.Schema.VendorMediaImportProjectFileRawDataRow
       Settings.Displays.InsertUpdate = "VendorMediaImportProjectFileRawDataRow.InsertUpdate"
       Settings.Displays.ListClass = m_actionClass.DisplayList

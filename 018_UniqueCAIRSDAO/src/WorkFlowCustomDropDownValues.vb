@@ -19,7 +19,7 @@ Public Class WorkFlowCustomDropDownValues
         Dim dbh As DAO.DAOBase.DAOBaseHelper = New DAO.DAOBase.DAOBaseHelper("Work Order Custom Drop Down Values", DAO.DAOBase.DAOBaseHelper.Options.None)
 
         ' Add custom settings here...
-        dbh.PrimarySortField = CAIRS.Common.Schema.WorkFlowCustomDropDownValues.Fields.DisplayKey.ToString
+        dbh.PrimarySortField = CAIRS.Common.Schema.WorkFlowCustomDropDownValues.Fields.SortOrder.ToString
         dbh.SourceSchema = New Unique.CAIRS.Common.Schema.WorkFlowCustomDropDownValues
         dbh.Actions.SelectKey = "WorkFlowCustomDropDownValues.SELECT"
         dbh.Actions.InsertBeginKey = "WorkFlowCustomDropDownValues.INSERT.BEGIN"
@@ -27,7 +27,7 @@ Public Class WorkFlowCustomDropDownValues
         dbh.Actions.DeleteKey = "WorkFlowCustomDropDownValues.DELETE"
         dbh.Actions.UpdateKey = "WorkFlowCustomDropDownValues.UPDATE"
         dbh.Actions.ListKey = "WorkFlowCustomDropDownValues.LIST"
-        dbh.ParentGuidFieldName = CAIRS.Common.Schema.WorkFlowCustomDropDownValues.Fields.DisplayKey.ToString
+        dbh.ParentGuidFieldName = CAIRS.Common.Schema.WorkFlowCustomDropDownValues.Fields.CustomField_GUID.ToString
         dbh.Displays.InsertUpdate = "WorkFlowCustomDropDownValues.InsertUpdate"
         dbh.Displays.List = "WorkFlowCustomDropDownValues.List"
 

@@ -24,11 +24,11 @@ Public Class WorkProjectPackageFields
         With rv
             Dim custCust As New UNI.Schema.WorkPackageFields
             .SourceSchema = custCust
-            ' Field rows are children of a work package and are sorted by FieldOrder, then
-            ' PackageFieldName.
-            .ParentGuidFieldName = custCust.[Fn](UNI.Schema.WorkPackageFields.Fields.WorkPackageGUID, False)
-            .PrimarySortField = custCust.[Fn](UNI.Schema.WorkPackageFields.Fields.FieldOrder, False)
-            .SecondarySortField = custCust.[Fn](UNI.Schema.WorkPackageFields.Fields.PackageFieldName, False)
+            ' Field rows are children of a work package and are sorted by Display_Name, then
+            ' Field_Name.
+            .ParentGuidFieldName = custCust.[Fn](UNI.Schema.WorkPackageFields.Fields.WorkOrderPackageGUID, False)
+            .PrimarySortField = custCust.[Fn](UNI.Schema.WorkPackageFields.Fields.Display_Name, False)
+            .SecondarySortField = custCust.[Fn](UNI.Schema.WorkPackageFields.Fields.Field_Name, False)
             .Displays.InsertUpdate="WorkProjectPackageFields.InsertUpdate"
             ' List and InsertUpdate share one display key, so both use the same grid layout.
             .Displays.List="WorkProjectPackageFields.InsertUpdate"

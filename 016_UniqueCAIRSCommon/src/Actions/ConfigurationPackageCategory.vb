@@ -6,7 +6,7 @@ Namespace Actions
 ''' display list.
 ''' </summary>
 Public Class ConfigurationPackageCategory
-    Implements IActionClass
+    Implements IActionClass, IActionBasic
     Public Sub New()
     End Sub
 
@@ -26,37 +26,37 @@ Public Class ConfigurationPackageCategory
     ''' </summary>
     Public Const SelectPublicPackageCategoryBySite As String = [Select] & "." & "SelectPublicPackageCategoryBySite"
 
-    Public ReadOnly Property DeleteKey As String
+    Public ReadOnly Property DeleteKey As String Implements IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey As String
+    Public ReadOnly Property InsertBeginKey As String Implements IActionBasic.InsertBeginKey
         Get
             Return InsertBegin
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey As String
+    Public ReadOnly Property InsertKey As String Implements IActionBasic.InsertKey
         Get
             Return Insert
         End Get
     End Property
 
-    Public ReadOnly Property ListKey As String
+    Public ReadOnly Property ListKey As String Implements IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey As String
+    Public ReadOnly Property SelectKey As String Implements IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey As String
+    Public ReadOnly Property UpdateKey As String Implements IActionBasic.UpdateKey
         Get
             Return Update
         End Get

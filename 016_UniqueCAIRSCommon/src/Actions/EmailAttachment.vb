@@ -6,7 +6,7 @@ Namespace Actions
 ''' Delete or Insert constant.
 ''' </summary>
 Public Class EmailAttachment
-    Implements IActionClass
+    Implements IActionClass, IActionBasic
 
     Public Const ClassName As String = "EmailAttachment"
     ''' <summary>
@@ -18,7 +18,7 @@ Public Class EmailAttachment
     Public Const List As String = ClassName & ".LIST"
     Public Const [Select] As String = ClassName & ".SELECT"
 
-    Public ReadOnly Property DeleteKey As String
+    Public ReadOnly Property DeleteKey As String Implements IActionBasic.DeleteKey
         Get
             ' With no Delete or Insert constants, this property and the two insert properties
             ' return String.Empty.
@@ -26,31 +26,31 @@ Public Class EmailAttachment
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey As String
+    Public ReadOnly Property InsertBeginKey As String Implements IActionBasic.InsertBeginKey
         Get
             Return String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey As String
+    Public ReadOnly Property InsertKey As String Implements IActionBasic.InsertKey
         Get
             Return String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property ListKey As String
+    Public ReadOnly Property ListKey As String Implements IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey As String
+    Public ReadOnly Property SelectKey As String Implements IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey As String
+    Public ReadOnly Property UpdateKey As String Implements IActionBasic.UpdateKey
         Get
             Return Update
         End Get

@@ -6,7 +6,7 @@ Namespace Actions
 ''' one applies. There are no Insert or InsertBegin constants.
 ''' </summary>
 Public Class EmailLogging
-    Implements IActionClass
+    Implements IActionClass, IActionBasic
 
     Public Const ClassName As String = "EmailLogging"
     ''' <summary>
@@ -20,38 +20,38 @@ Public Class EmailLogging
     Public Const List As String = ClassName & ".LIST"
     Public Const [Select] As String = ClassName & ".SELECT"
 
-    Public ReadOnly Property DeleteKey As String
+    Public ReadOnly Property DeleteKey As String Implements IActionBasic.DeleteKey
         Get
             Return Delete
         End Get
     End Property
 
-    Public ReadOnly Property InsertBeginKey As String
+    Public ReadOnly Property InsertBeginKey As String Implements IActionBasic.InsertBeginKey
         Get
             ' This group defines no insert keys, so both insert properties return String.Empty.
             Return String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property InsertKey As String
+    Public ReadOnly Property InsertKey As String Implements IActionBasic.InsertKey
         Get
             Return String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property ListKey As String
+    Public ReadOnly Property ListKey As String Implements IActionBasic.ListKey
         Get
             Return List
         End Get
     End Property
 
-    Public ReadOnly Property SelectKey As String
+    Public ReadOnly Property SelectKey As String Implements IActionBasic.SelectKey
         Get
             Return [Select]
         End Get
     End Property
 
-    Public ReadOnly Property UpdateKey As String
+    Public ReadOnly Property UpdateKey As String Implements IActionBasic.UpdateKey
         Get
             Return Update
         End Get

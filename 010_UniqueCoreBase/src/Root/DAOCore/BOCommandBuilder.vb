@@ -323,7 +323,7 @@ Namespace Root.DAOCore
 
 
         Public Sub AddSelectField(ByVal item As DAOCore.DAODataCommand.ISelectField) Implements ICommandBuilderBase.AddSelectField
-            If item.AggregateType = SQLAggregateFunction.None OrElse item.AggregateType = SQLAggregateFunction.ReturnBitAsSelectField Then
+            If item.AggregateType = SQLAggregateFunction.None OrElse item.AggregateType = SQLAggregateFunction.ReturnBitAsSelectField OrElse item.AggregateType = SQLAggregateFunction.GROUPBY Then
                 AddRawSQLText(item.FieldExpression)
                 ' Nothing counts as empty here too. The alias is written only when it differs from
                 ' the expression, so "Name AS Name" is never produced.
@@ -345,10 +345,10 @@ Namespace Root.DAOCore
             Dim addedItem As Boolean
             Dim lstGroupBy As New List(Of DAOCore.DAODataCommand.ISelectField)
             For Each selectItem As DAOCore.DAODataCommand.ISelectField In lstSelect
-                ' Only fields with AggregateType None are grouped. ReturnBitAsSelectField fields
+                ' Only fields with AggregateType None or GROUPBY are grouped. ReturnBitAsSelectField fields
                 ' are selected raw but are not grouped. GroupByExpression is written, not
                 ' FieldExpression.
-                If selectItem.AggregateType = SQLAggregateFunction.None Then
+                If selectItem.AggregateType = SQLAggregateFunction.None OrElse selectItem.AggregateType = SQLAggregateFunction.GROUPBY Then
                     lstGroupBy.Add(selectItem)
                 End If
             Next

@@ -727,7 +727,7 @@ Friend Class DAOCommandBuilder
             item.ParameterName = FixParameterName(item.ParameterName)
             item.ParameterName = GetUnusedParameterName(item.ParameterName)
             item.ParameterPosition = AddSQLParameter(item.ParameterName, item.ParameterDefaultValue, item.ParameterDataType)
-        ElseIf item.AggregateType = SQLAggregateFunction.None OrElse item.AggregateType = SQLAggregateFunction.Distinct Then
+        ElseIf item.AggregateType = SQLAggregateFunction.None OrElse item.AggregateType = SQLAggregateFunction.Distinct OrElse item.AggregateType = SQLAggregateFunction.GROUPBY Then
             If item.Round Then
                 ' Rounding is always to 2 decimal places.
                 AddRawSQLText(" ROUND(" & item.FieldExpression & ",2) ")
@@ -748,8 +748,8 @@ Friend Class DAOCommandBuilder
         Dim lstParams As New List(Of DAODataCommand.ISelectField)
 
         For Each item In lstSelect
-            ' Only fields with no aggregate are grouped; Distinct fields are left out.
-            If item.AggregateType = SQLAggregateFunction.None Then
+            ' Only fields with no aggregate or GROUPBY are grouped; Distinct fields are left out.
+            If item.AggregateType = SQLAggregateFunction.None OrElse item.AggregateType = SQLAggregateFunction.GROUPBY Then
                 lstParams.Add(item)
             End If
         Next

@@ -273,9 +273,9 @@ Namespace Root.DAOCore.DAODataCommand
 
     Public Shared Function BuildExpressionAndAggregate(expression As String, aggregate As SQLAggregateFunction) As String
 
-      ' None leaves the expression unwrapped. Any other value writes its enum
+      ' None and GROUPBY leave the expression unwrapped. Any other value writes its enum
       ' name as the SQL function, so a member X on "Amount" gives "X(Amount)".
-      If aggregate = SQLAggregateFunction.NONE OrElse aggregate = SQLAggregateFunction.None Then
+      If aggregate = SQLAggregateFunction.NONE OrElse aggregate = SQLAggregateFunction.GROUPBY Then
         Return expression
       Else
         Return String.Format("{0}({1})", aggregate.ToString(), expression)

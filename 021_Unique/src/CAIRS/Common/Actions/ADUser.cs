@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// This group only lists, using "ADUser.LIST". Every other basic key returns null.
 	/// </summary>
-	public class ADUser : IActionClass
+	public class ADUser : IActionClass, IActionBasic
 	{
 		#region Constants
 		public const string ClassName = "ADUser";

@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the AliFileTransfer class
     /// </summary>
-    public class AliFileTransfer : IActionClass
+    public class AliFileTransfer : IActionClass, IActionBasic
     {
         #region Properties
 

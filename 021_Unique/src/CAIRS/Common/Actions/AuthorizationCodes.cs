@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Catalogue for authorization codes: the standard keys plus billing-account and subscriber
     /// lookups, a switch check, a sent-to-switch update and a list of deleted codes.
     /// </summary>
-    public class AuthorizationCodes : IActionClass
+    public class AuthorizationCodes : IActionClass, IActionBasic
     {
         public const string ClassName = "AuthorizationCodes";
 

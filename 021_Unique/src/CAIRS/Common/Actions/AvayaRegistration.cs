@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Read-only catalogue that offers listing only.
 	/// </summary>
-	public class AvayaRegistration : IActionClass 
+	public class AvayaRegistration : IActionClass, IActionBasic 
 	{
         public const string ClassName = "AvayaRegistration";
 

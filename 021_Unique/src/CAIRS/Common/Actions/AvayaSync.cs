@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Action catalogue for Avaya synchronisation, shaped like the Cisco one: six standard keys and
 	/// one unfiltered listing.
 	/// </summary>
-	public class AvayaSync : IActionClass 
+	public class AvayaSync : IActionClass, IActionBasic 
 	{
         public const string ClassName = "AvayaSync";
 

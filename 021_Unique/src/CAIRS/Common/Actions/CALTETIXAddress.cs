@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for address records, with two extra list actions besides the standard set.
     /// </summary>
-    public class CALTETIXAddress : IActionClass
+    public class CALTETIXAddress : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIXAddress";

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for config files, plus a live-preview action.
     /// </summary>
-    public class CALTETIXConfigFile : IActionClass
+    public class CALTETIXConfigFile : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIXConfigFile";

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for config file data entries. Only the standard set is defined.
     /// </summary>
-    public class CALTETIXConfigFileDataEntry : IActionClass
+    public class CALTETIXConfigFileDataEntry : IActionClass, IActionBasic
     {
         #region Constants
         /// <summary>

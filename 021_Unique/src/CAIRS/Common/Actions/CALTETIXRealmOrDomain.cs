@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for realm or domain records. Only the standard set is defined.
     /// </summary>
-    public class CALTETIXRealmOrDomain : IActionClass
+    public class CALTETIXRealmOrDomain : IActionClass, IActionBasic
     {
         #region Constants
         /// <summary>

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for set types, plus one extra select action for an image.
     /// </summary>
-    public class CALTETIXSetType : IActionClass
+    public class CALTETIXSetType : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIXSetType";

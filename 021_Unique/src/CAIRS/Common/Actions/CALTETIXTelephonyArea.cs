@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Exposes the standard list, select, insert, update and delete action keys for telephony
     /// areas. No extra actions are registered.
     /// </summary>
-    public class CALTETIXTelephonyArea : IActionClass
+    public class CALTETIXTelephonyArea : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIXTelephonyArea";

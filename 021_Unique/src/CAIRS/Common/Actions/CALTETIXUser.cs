@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Action keys for user records. Three extra list actions cover related users and user-address
     /// links.
     /// </summary>
-    public class CALTETIXUser : IActionClass
+    public class CALTETIXUser : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIXUser";

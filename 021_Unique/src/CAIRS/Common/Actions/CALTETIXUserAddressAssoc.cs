@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Action keys for user-to-address link records. CALTETIXUser also defines a list key for the same
     /// links under its own "CALTETIXUser" prefix.
     /// </summary>
-    public class CALTETIXUserAddressAssoc : IActionClass
+    public class CALTETIXUserAddressAssoc : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIXUserAddressAssoc";

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for LAN records. Only the standard verbs and the insert-begin step are defined.
     /// </summary>
-    public class CALTETIX_LAN : IActionClass
+    public class CALTETIX_LAN : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "CALTETIX_LAN";

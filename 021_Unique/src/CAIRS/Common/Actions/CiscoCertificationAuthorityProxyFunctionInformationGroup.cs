@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Catalogue for Cisco certification authority proxy function groups, with only the six
 	/// standard keys.
 	/// </summary>
-	public class CiscoCertificationAuthorityProxyFunctionInformationGroup : IActionClass 
+	public class CiscoCertificationAuthorityProxyFunctionInformationGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoCertificationAuthorityProxyFunctionInformationGroup";
 

@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Catalogue for Cisco CTI phones: the six standard keys plus one action that removes deleted
 	/// CTI phones.
 	/// </summary>
-	public class CiscoCtiPhone : IActionClass 
+	public class CiscoCtiPhone : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoCtiPhone";
 

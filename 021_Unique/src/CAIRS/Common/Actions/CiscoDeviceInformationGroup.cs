@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Catalogue for Cisco device information groups, limited to the six standard keys.
 	/// </summary>
-	public class CiscoDeviceInformationGroup : IActionClass 
+	public class CiscoDeviceInformationGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoDeviceInformationGroup";
 

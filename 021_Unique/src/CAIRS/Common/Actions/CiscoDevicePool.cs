@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Action keys for Cisco device pools: the six basic keys plus four sub-actions.
 	/// </summary>
-	public class CiscoDevicePool : IActionClass
+	public class CiscoDevicePool : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "CiscoDevicePool";

@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Catalogue for Cisco device profile groups, with three extra listings for gateway endpoints
 	/// and extension mobility logins.
 	/// </summary>
-	public class CiscoDeviceProfileInformationGroup : IActionClass 
+	public class CiscoDeviceProfileInformationGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoDeviceProfileInformationGroup";
 

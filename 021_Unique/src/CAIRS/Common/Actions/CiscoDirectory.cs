@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Action catalogue for Cisco directories, with only the six standard keys and no extra
 	/// actions.
 	/// </summary>
-	public class CiscoDirectory : IActionClass 
+	public class CiscoDirectory : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoDirectory";
 

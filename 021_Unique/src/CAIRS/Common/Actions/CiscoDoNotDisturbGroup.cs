@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Catalogue for Cisco do-not-disturb groups, limited to the six standard keys.
 	/// </summary>
-	public class CiscoDoNotDisturbGroup : IActionClass 
+	public class CiscoDoNotDisturbGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoDoNotDisturbGroup";
 

@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Catalogue for Cisco MLPP and confidential access level groups, with only the six standard
 	/// keys.
 	/// </summary>
-	public class CiscoMlppAndConfidentialAccessLevelInformationGroup : IActionClass 
+	public class CiscoMlppAndConfidentialAccessLevelInformationGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoMlppAndConfidentialAccessLevelInformationGroup";
 

@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Catalogue for Cisco product-specific configuration layout groups, limited to the six
 	/// standard keys.
 	/// </summary>
-	public class CiscoProductSpecificConfigurationLayoutGroup : IActionClass 
+	public class CiscoProductSpecificConfigurationLayoutGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoProductSpecificConfigurationLayoutGroup";
 

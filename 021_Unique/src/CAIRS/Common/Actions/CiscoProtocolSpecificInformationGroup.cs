@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Catalogue for Cisco protocol-specific information groups, with only the standard insert,
 	/// update, delete, list and select keys.
 	/// </summary>
-	public class CiscoProtocolSpecificInformationGroup : IActionClass 
+	public class CiscoProtocolSpecificInformationGroup : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoProtocolSpecificInformationGroup";
 

@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Action catalogue for Cisco synchronisation: the six standard keys plus one unfiltered
 	/// listing.
 	/// </summary>
-	public class CiscoSync : IActionClass 
+	public class CiscoSync : IActionClass, IActionBasic 
 	{
         public const string ClassName = "CiscoSync";
 

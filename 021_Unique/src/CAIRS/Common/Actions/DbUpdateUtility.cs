@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the DbUpdateUtility class
     /// </summary>
-    public class DbUpdateUtility : IActionClass
+    public class DbUpdateUtility : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for DeletedUsers.
 	/// </summary>
-	public class DeletedUsers : IActionClass
+	public class DeletedUsers : IActionClass, IActionBasic
 	{
 		#region Constants
 		/// <summary>

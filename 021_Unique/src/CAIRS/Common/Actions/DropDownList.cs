@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the DropDownList class
     /// </summary>
-    public class DropDownList : IActionClass
+    public class DropDownList : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the GeneralTask class
     /// </summary>
-    public class GeneralTask : IActionClass
+    public class GeneralTask : IActionClass, IActionBasic
     {
         #region Properties
 

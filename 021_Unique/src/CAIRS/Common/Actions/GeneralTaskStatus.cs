@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the GeneralTaskStatus class
     /// </summary>
-    public class GeneralTaskStatus : IActionClass
+    public class GeneralTaskStatus : IActionClass, IActionBasic
     {
         #region Properties
 

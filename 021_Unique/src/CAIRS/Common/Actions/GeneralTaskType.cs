@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the GeneralTaskType class
     /// </summary>
-    public class GeneralTaskType : IActionClass
+    public class GeneralTaskType : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Custom report actions. All three sub-actions are filed under the List verb, including report
 	/// generation and file creation.
 	/// </summary>
-	public class GlobalCustomReport : IActionClass
+	public class GlobalCustomReport : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "GlobalCustomReport";

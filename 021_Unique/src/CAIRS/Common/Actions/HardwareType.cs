@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the HardwareType class
     /// </summary>
-    public class HardwareType : IActionClass
+    public class HardwareType : IActionClass, IActionBasic
     {
         #region Properties
 

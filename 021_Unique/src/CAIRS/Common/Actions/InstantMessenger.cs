@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the InstantMessenger class
     /// </summary>
-    public class InstantMessenger : IActionClass
+    public class InstantMessenger : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -12,7 +12,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Provides action information for classes that use the IActionBasic interface.
     /// </summary>
     /// <see cref="IActionClass"/>
-    public class Interface411 : IActionClass, IActionSiteAssociation
+    public class Interface411 : IActionClass, IActionBasic, IActionSiteAssociation
     {
         #region Properties
 
@@ -159,7 +159,7 @@ namespace Unique.CAIRS.Common.Actions
     /// their values are compiled into every assembly that uses them, and changing a name requires
     /// rebuilding those callers.
     /// </summary>
-    public class Interface411ColumnMapping : IActionClass
+    public class Interface411ColumnMapping : IActionClass, IActionBasic
     {
         #region Properties
 
@@ -245,7 +245,7 @@ namespace Unique.CAIRS.Common.Actions
     /// "Interface411SiteAssoc.INSERT.BEGIN". The delete, list, select and update keys return null
     /// instead of a name.
     /// </summary>
-    public class Interface411SiteAssoc : IActionClass
+    public class Interface411SiteAssoc : IActionClass, IActionBasic
     {
         #region Properties
 

@@ -6,7 +6,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Keys for the emergency-services location export. The six base keys are followed by three
 	/// project keys.
 	/// </summary>
-	public class Interface911 : Unique.CoreBase.ActionBase.IActionClass
+	public class Interface911 : Unique.CoreBase.ActionBase.IActionClass, Unique.CoreBase.ActionBase.IActionBasic
 	{
 		#region 7.10.4 Project Code Actions
 		public const string ClassName = "Interface911";

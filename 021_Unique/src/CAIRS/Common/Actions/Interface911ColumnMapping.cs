@@ -6,7 +6,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Defines only the six base keys, for example "Interface911ColumnMapping.SELECT", and no
 	/// project keys.
 	/// </summary>
-	public class Interface911ColumnMapping : Unique.CoreBase.ActionBase.IActionClass
+	public class Interface911ColumnMapping : Unique.CoreBase.ActionBase.IActionClass, Unique.CoreBase.ActionBase.IActionBasic
 	{
 		#region 7.10.4 Project Code Actions
 		public const string ClassName = "Interface911ColumnMapping";

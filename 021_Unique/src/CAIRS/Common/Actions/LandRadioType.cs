@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Manages the actions used by the LandRadioType class
     /// </summary>
-    public class LandRadioType : IActionClass
+    public class LandRadioType : IActionClass, IActionBasic
     {
         #region Properties
 

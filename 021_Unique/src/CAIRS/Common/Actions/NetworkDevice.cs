@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for network devices, plus one extra list action for connectivity.
     /// </summary>
-    public class NetworkDevice : IActionClass
+    public class NetworkDevice : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "NetworkDevice";

@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Action keys for network device adapter types. Each key is the class name plus an operation,
     /// e.g. "NetworkDeviceAdapterType.UPDATE".
     /// </summary>
-    public class NetworkDeviceAdapterType : IActionClass
+    public class NetworkDeviceAdapterType : IActionClass, IActionBasic
     {
 		public const string ClassName = "NetworkDeviceAdapterType";
 

@@ -12,7 +12,7 @@ namespace Unique.CAIRS.Common.Actions
     /// connection lists, loading single ports, saving connections, disconnecting and listing port
     /// types.
     /// </summary>
-    public class NetworkDevicePort : IActionClass
+    public class NetworkDevicePort : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "NetworkDevicePort";

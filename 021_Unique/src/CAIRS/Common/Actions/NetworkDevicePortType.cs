@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for network device port types. Only the standard set is defined.
     /// </summary>
-    public class NetworkDevicePortType : IActionClass
+    public class NetworkDevicePortType : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "NetworkDevicePortType";

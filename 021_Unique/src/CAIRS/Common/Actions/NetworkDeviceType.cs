@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for network device types. Only the standard set is defined.
     /// </summary>
-    public class NetworkDeviceType : IActionClass
+    public class NetworkDeviceType : IActionClass, IActionBasic
     {
         #region Constants
         /// <summary>

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for Note.
 	/// </summary>
-	public class Note : IActionClass
+	public class Note : IActionClass, IActionBasic
 	{
 		/// <summary>
 		/// Every key below starts with this text, e.g. Delete is "Note.DELETE".

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for NoteCategory.
 	/// </summary>
-	public class NoteCategory : IActionClass
+	public class NoteCategory : IActionClass, IActionBasic
 	{
 		/// <summary>
 		/// Prefix for every key below, e.g. List is "NoteCategory.LIST".

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for PassThroughDevice.
 	/// </summary>
-	public class PassthroughDevice : IActionClass
+	public class PassthroughDevice : IActionClass, IActionBasic
 	{
 		/// <summary>
 		/// Action keys for pass-through devices. The basic keys follow the usual pattern, and every

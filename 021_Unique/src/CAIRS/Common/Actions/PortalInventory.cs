@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for PortalInventory.
 	/// </summary>
-	public class PortalInventory : IActionClass
+	public class PortalInventory : IActionClass, IActionBasic
 	{
 		/// <summary>
 		/// Only List and three list variants exist for this group.

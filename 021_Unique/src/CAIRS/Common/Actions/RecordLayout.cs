@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Record layout actions: the six basic keys and no sub-actions.
 	/// </summary>
-	public class RecordLayout : IActionClass
+	public class RecordLayout : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "RecordLayout";

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Report group actions. Update is the only key, and every other basic key is an empty string.
 	/// </summary>
-	public class ReportIntegrationGroup : IActionClass
+	public class ReportIntegrationGroup : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "ReportIntegrationGroup";

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for SecurityMonitor.
 	/// </summary>
-	public class SecurityMonitor : IActionClass
+	public class SecurityMonitor : IActionClass, IActionBasic
 	{
 		#region Constants
 		/// <summary>

@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Action keys for subscribers. Besides the basic keys every action class exposes, it also
 	/// supplies a list-summary key through IActionSummaryList.
 	/// </summary>
-	public class Subscribers : IActionClass, IActionSummaryList
+	public class Subscribers : IActionClass, IActionBasic, IActionSummaryList
 	{
 		//Class Definition
 		public const string ClassName = "Subscribers";

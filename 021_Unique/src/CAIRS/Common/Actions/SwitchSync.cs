@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// followed by a dotted path. For example, GetSyncRequests is
 	/// "SwitchSync.SELECT.GETSYNCREQUESTS".
 	/// </summary>
-	public class SwitchSync : Unique.CoreBase.ActionBase.IActionClass
+	public class SwitchSync : Unique.CoreBase.ActionBase.IActionClass, Unique.CoreBase.ActionBase.IActionBasic
 	{
 		#region 7.10.4 Project Code Actions
 		/// <summary>

@@ -6,7 +6,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Keys for the sync log. Most suffixes are mixed case; for example, UpdateSyncStatus is
 	/// "SwitchSyncLog.UPDATE.SyncStatus".
 	/// </summary>
-	public class SwitchSyncLog:Unique.CoreBase.ActionBase.IActionClass
+	public class SwitchSyncLog:Unique.CoreBase.ActionBase.IActionClass, Unique.CoreBase.ActionBase.IActionBasic
 	{
 		#region 7.10.4 Project Code Actions
 		public const string ClassName = "SwitchSyncLog";

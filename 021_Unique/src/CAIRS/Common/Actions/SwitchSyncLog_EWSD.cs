@@ -6,7 +6,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Keys for the EWSD sync log. Besides the six base keys, this class defines only
 	/// CheckSwitchRequestTime.
 	/// </summary>
-	public class SwitchSyncLog_EWSD:Unique.CoreBase.ActionBase.IActionClass
+	public class SwitchSyncLog_EWSD:Unique.CoreBase.ActionBase.IActionClass, Unique.CoreBase.ActionBase.IActionBasic
 	{
 		#region 7.10.4 Project Code Actions
 		public const string ClassName = "SwitchSyncLog_EWSD";

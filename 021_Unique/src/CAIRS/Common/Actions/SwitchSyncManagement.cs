@@ -5,7 +5,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Summary description for SwitchSyncManagement.
 	/// </summary>
-	public class SwitchSyncManagement : Unique.CoreBase.ActionBase.IActionClass
+	public class SwitchSyncManagement : Unique.CoreBase.ActionBase.IActionClass, Unique.CoreBase.ActionBase.IActionBasic
 	{
 
 		#region 7.10.4 Project Code Actions

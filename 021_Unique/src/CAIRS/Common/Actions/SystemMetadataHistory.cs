@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// History actions: update, delete, list and select only. There are no insert keys and no
 	/// sub-actions.
 	/// </summary>
-	public class SystemMetadataHistory : IActionClass
+	public class SystemMetadataHistory : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "SystemMetadataHistory";

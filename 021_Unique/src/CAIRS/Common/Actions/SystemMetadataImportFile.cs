@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Import-file actions with no insert keys. Select, although declared among the additional
 	/// actions, serves as the basic select key.
 	/// </summary>
-	public class SystemMetadataImportFile : IActionClass
+	public class SystemMetadataImportFile : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "SystemMetadataImportFile";

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Metadata maintenance actions. This group declares no Insert or InsertBegin constant.
 	/// </summary>
-	public class SystemMetadataMain : IActionClass
+	public class SystemMetadataMain : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "SystemMetadataMain";

@@ -8,7 +8,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// Actions for converting phone lines to VoIP: the six basic keys plus sub-actions for
 	/// listings, billing, switches, association sets and saving.
 	/// </summary>
-	public class TdmToVoipConversion : IActionClass
+	public class TdmToVoipConversion : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "TdmToVoipConversion";

@@ -7,7 +7,7 @@ namespace Unique.CAIRS.Common.Actions
 	/// <summary>
 	/// Project actions for phone-line-to-VoIP work: the six basic keys plus one List sub-action.
 	/// </summary>
-	public class TdmToVoipProject : IActionClass
+	public class TdmToVoipProject : IActionClass, IActionBasic
 	{
 		//Class Definition
 		public const string ClassName = "TdmToVoipProject";

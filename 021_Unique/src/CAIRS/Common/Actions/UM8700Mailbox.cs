@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for UM8700 mailboxes. Only the standard set is defined.
     /// </summary>
-    public class UM8700Mailbox : IActionClass
+    public class UM8700Mailbox : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "UM8700Mailbox";

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for UM8700 mailbox call processors. Only the standard set is defined.
     /// </summary>
-    public class UM8700MailboxCallProcessor : IActionClass
+    public class UM8700MailboxCallProcessor : IActionClass, IActionBasic
     {
         #region Constants
         public const string ClassName = "UM8700MailboxCallProcessor";

@@ -10,7 +10,7 @@ namespace Unique.CAIRS.Common.Actions
     /// <summary>
     /// Action keys for UM8700 mailbox subscribers. Only the standard set is defined.
     /// </summary>
-    public class UM8700MailboxSubscriber : IActionClass
+    public class UM8700MailboxSubscriber : IActionClass, IActionBasic
     {
         #region Constants
         /// <summary>

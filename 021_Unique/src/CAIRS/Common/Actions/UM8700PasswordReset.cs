@@ -11,7 +11,7 @@ namespace Unique.CAIRS.Common.Actions
     /// Action keys for UM8700 password resets. All six standard keys are defined, and no extra
     /// actions are added.
     /// </summary>
-    public class UM8700PasswordReset : IActionClass
+    public class UM8700PasswordReset : IActionClass, IActionBasic
     {
         #region Constants
         /// <summary>
