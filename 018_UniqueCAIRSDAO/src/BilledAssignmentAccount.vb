@@ -37,7 +37,7 @@ Public Class BilledAssignmentAccount
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New Actions.BilledAssignmentAccount, "Billed Assignment Account")
         ' Newest Call_Date first.
-        helper.PrimarySortField = BilledAssignmentAccounts.Fields.Call_Date.ToString & " DESC"
+        helper.PrimarySortField = BilledAssignmentAccounts.Fields.Billing_Start_Date.ToString & " DESC"
         helper.SourceSchema = New BilledAssignmentAccounts
         ' Rows are children of a BilledAssignment through BilledAssignmentGuid.
         helper.ParentGuidFieldName = BilledAssignmentAccounts.Fields.BilledAssignmentGuid.ToString

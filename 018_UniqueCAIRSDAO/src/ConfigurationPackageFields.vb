@@ -11,7 +11,7 @@ Public Class ConfigurationPackageFields
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim ds As New DAOBaseHelper(New Actions.ConfigurationPackageFields, "Configuration Package Fields")
-        ds.ParentGuidFieldName = Schema.ConfigurationPackageFields.Fields.ConfigPackageGUID.ToString
+        ds.ParentGuidFieldName = Schema.ConfigurationPackageFields.Fields.PackageGUID.ToString
         ds.PrimarySortField = Schema.ConfigurationPackageFields.Fields.Category.ToString
         ds.SecondarySortField = Schema.ConfigurationPackageFields.Fields.Sequence.ToString & "," & Schema.ConfigurationPackageFields.Fields.CustomFieldLabel.ToString
         ds.SourceSchema = New Schema.ConfigurationPackageFields

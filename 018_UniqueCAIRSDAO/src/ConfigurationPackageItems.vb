@@ -23,7 +23,7 @@ Public Class ConfigurationPackageItems
     Private Shared Function Settings() As DAOBaseHelper
         Dim retVal As New DAOBaseHelper(New Common.Actions.ConfigurationPackageItems, "Configuration Package Items")
         retVal.PrimarySortField = Schema.ConfigurationPackageItems.Fields.Guid.ToString()
-        retVal.ParentGuidFieldName = Schema.ConfigurationPackageFields.Fields.Configuration_Package_Guid.ToString()
+        retVal.ParentGuidFieldName = Schema.ConfigurationPackageItems.Fields.PackageGUID.ToString()
         retVal.SourceSchema = New Common.Schema.View.ConfigurationPackageItemList()
         retVal.Displays.InsertUpdate = "ConfigurationPackageItems.List"
         retVal.Displays.List = "ConfigurationPackageItems.List"

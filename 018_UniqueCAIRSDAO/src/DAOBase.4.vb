@@ -46,6 +46,8 @@ Partial Public Class DAOBase
     Protected Overridable Sub DoList(p_modelState As ModelState)
 
         Dim displayListClass As Display.Interfaces.DisplayItemBase = Me.m_settings.Displays.ListClass
+        ' A handler that names no list display lists through the basic display of its schema.
+        If displayListClass Is Nothing AndAlso String.IsNullOrEmpty(Me.m_settings.Displays.List) Then displayListClass = GetBasicDisplay(p_modelState)
         If displayListClass Is Nothing Then
             DoList(p_modelState, Me.m_settings.Displays.List, Me.m_settings.ParentGuidFieldName, DoList_OrderByClause())
         Else

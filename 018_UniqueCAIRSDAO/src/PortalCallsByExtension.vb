@@ -31,10 +31,10 @@ Public Class PortalCallsByExtension
 	Private Shared Function Settings() As DAOBaseHelper
 		Dim dbh As New DAOBaseHelper(New Actions.PortalCallsByExtension(), "Bill Total")
 
-		' Rows are filtered under a billing period parent.
-		dbh.ParentGuidFieldName = View.PortalCallsByExtension.Fields.BillingPeriodGUID.ToString()
-		' Sorted by call direction.
-		dbh.PrimarySortField = View.PortalCallsByExtension.Fields.CallDirection.ToString()
+		' Rows are filtered under a billed history parent.
+		dbh.ParentGuidFieldName = View.PortalCallsByExtension.Fields.BilledHistoryGUID.ToString()
+		' Sorted by call type.
+		dbh.PrimarySortField = View.PortalCallsByExtension.Fields.Call_Type.ToString()
 		dbh.SourceSchema = New View.PortalCallsByExtension()
 		' Insert/update points at the list key; there is no edit display.
 		dbh.Displays.InsertUpdate = Keys.PortalCallsByExtension.List

@@ -33,7 +33,7 @@ Public Class PortalCurrentCharges
   Private Shared Function Settings() As DAOBaseHelper
 
     Dim returnValue As New DAOBaseHelper(New Common.Actions.PortalCurrentCharges, "Bill Total")
-    returnValue.ParentGuidFieldName = View.PortalCurrentCharges.Fields.BillSummaryGuid.ToString
+    returnValue.ParentGuidFieldName = View.PortalCurrentCharges.Fields.BilledHistoryGUID.ToString
     returnValue.SourceSchema = New View.PortalCurrentCharges
     returnValue.Displays.InsertUpdate = "PortalCurrentCharges.List"
     returnValue.Displays.List = "PortalCurrentCharges.List"
@@ -224,7 +224,7 @@ Public Class PortalCurrentCharges
     'Select
     '******************************
     cmdBuilder.AddRawSQLText("SELECT ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BilledHistoryGUID, True))
     cmdBuilder.AddCommaToSQLText()
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Call_Charge, True) & " + ")
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_OneTime_Charge, True) & " + ")
@@ -236,7 +236,7 @@ Public Class PortalCurrentCharges
     '******************************
     cmdBuilder.AddRawSQLText(" FROM " & chargesView.ViewName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billedHistory.TableName)
-    cmdBuilder.AddRawSQLText(" ON " & chargesView.Fn(chargesView.Fields.BillSummaryGuid, False) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
+    cmdBuilder.AddRawSQLText(" ON " & chargesView.Fn(chargesView.Fields.BilledHistoryGUID, False) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON " & billingAccount.Fn(billingAccount.Fields.GUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.BillingAccountGUID, True))
 
@@ -334,7 +334,7 @@ Public Class PortalCurrentCharges
     'Select
     '******************************
     cmdBuilder.AddRawSQLText("SELECT ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BilledHistoryGUID, True))
     cmdBuilder.AddCommaToSQLText()
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Call_Charge, True) & " + ")
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_OneTime_Charge, True) & " + ")
@@ -345,7 +345,7 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText(" FROM " & chargesView.ViewName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billedHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BilledHistoryGUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
 
 
     'WHERE:
@@ -441,7 +441,7 @@ Public Class PortalCurrentCharges
     'Select
     '******************************
     cmdBuilder.AddRawSQLText("SELECT ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BilledHistoryGUID, True))
     cmdBuilder.AddCommaToSQLText()
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_Call_Charge, True) & " + ")
     cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.Total_OneTime_Charge, True) & " + ")
@@ -452,7 +452,7 @@ Public Class PortalCurrentCharges
     cmdBuilder.AddRawSQLText(" FROM " & chargesView.ViewName)
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billedHistory.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
-    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BillSummaryGuid, True) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
+    cmdBuilder.AddRawSQLText(chargesView.Fn(chargesView.Fields.BilledHistoryGUID, True) & " = " & billedHistory.Fn(billedHistory.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN " & billingAccount.TableName)
     cmdBuilder.AddRawSQLText(" ON ")
     cmdBuilder.AddRawSQLText(billedHistory.Fn(billedHistory.Fields.BillingAccountGUID, True) & " = " & billingAccount.Fn(billingAccount.Fields.GUID, True))

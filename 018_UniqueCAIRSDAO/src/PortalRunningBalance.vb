@@ -23,7 +23,7 @@ Public Class PortalRunningBalance
     Private Shared Function Settings() As DAOBaseHelper
         Dim _settings = New DAOBaseHelper(New Actions.PortalRunningBalance, "Bill Total")
         With _settings
-            .ParentGuidFieldName = Schema.View.PortalRunningBalance.Fields.BILLING_ACCOUNT_GUID.ToString()
+            .ParentGuidFieldName = Schema.View.PortalRunningBalance.Fields.BillingAccountGUID.ToString()
             .SourceSchema = New Schema.View.PortalRunningBalance
             ' " DESC" is appended to the field name so the most recent billing period is
             ' listed first.
@@ -145,7 +145,7 @@ Public Class PortalRunningBalance
         bldr.AddRawSQLText(" WHERE ")
         bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BILLING_PERIOD), " = ", recentdate, System.Data.DbType.Date)
         bldr.AddRawSQLText(" AND ")
-        bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BILLING_ACCOUNT_GUID), " = ", accountGuid, System.Data.DbType.Guid)
+        bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BillingAccountGUID), " = ", accountGuid, System.Data.DbType.Guid)
 
         Return bldr.BuildDbCommand
     End Function
@@ -158,7 +158,7 @@ Public Class PortalRunningBalance
         bldr.AddRawSQLText(" SELECT MAX(" & pSchema.Fn(schema.View.PortalRunningBalance.Fields.BILLING_PERIOD) & ") as maxdate")
         bldr.AddRawSQLText(" FROM " & pSchema.ViewName)
         bldr.AddRawSQLText(" WHERE ")
-        bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BILLING_ACCOUNT_GUID), " = ", accountGuid, System.Data.DbType.Guid)
+        bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BillingAccountGUID), " = ", accountGuid, System.Data.DbType.Guid)
 
         Return bldr.BuildDbCommand
     End Function

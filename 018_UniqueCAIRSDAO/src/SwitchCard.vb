@@ -20,7 +20,7 @@ Public Class SwitchCard : Inherits Unique.CAIRS.DAO.DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim result As New DAOBaseHelper("Switch Card", DAOBaseHelper.Options.None)
-        result.PrimarySortField = Common.Schema.SwitchCard.Fields.Card_Number.ToString
+        result.PrimarySortField = Common.Schema.SwitchCard.Fields.Name.ToString
         result.ParentGuidFieldName = Common.Schema.SwitchCard.Fields.SwitchGUID.ToString
         result.SourceSchema = New Common.Schema.SwitchCard
         With result.Actions

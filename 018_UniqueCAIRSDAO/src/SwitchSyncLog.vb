@@ -26,7 +26,7 @@ Public Class SwitchSyncLog
 		Dim baseSettings As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchSyncLog, "SwitchSyncLog")
 		With baseSettings
 			.SourceSchema = New Unique.CAIRS.Common.Schema.SwitchSyncLog
-			.PrimaryKeyName = CType(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SwitchSyncLogGUID, Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields).ToString
+			.PrimaryKeyName = Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.GUID.ToString
 			.Displays.InsertUpdate = "SwitchSyncLog.InsertUpdate"
 			.Displays.List = "SwitchSyncLog.List"
 		End With
@@ -149,9 +149,9 @@ Public Class SwitchSyncLog
 			'call base list (with default searches etc)
 			Dim SearchGroup As New Group(SearchOperator.[AND])
 
-			' Lists only the log whose SwitchSyncLogGUID equals the GUID item.
+			' Lists only the log whose GUID equals the GUID item.
 			SearchGroup.AddItemToSearch(New Item( _
-			 CType(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SwitchSyncLogGUID, Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields).ToString, _
+			 Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.GUID.ToString, _
 			 "=", _
 			 p_modelState.HashTable("GUID"), _
 			System.Data.DbType.Guid))
@@ -198,8 +198,8 @@ Public Class SwitchSyncLog
 			cmdBldr.AddSQLParameter(SyncLogSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SyncDetails), p_modelState.HashTable("SwitchDataSync.SyncDetails"), DbType.String)
 		End If
 
-		cmdBldr.AddRawSQLText(String.Format(" WHERE {0}=", SyncLogSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SwitchSyncLogGUID)))
-		cmdBldr.AddSQLParameter(SyncLogSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SwitchSyncLogGUID), syncLogGUID, DbType.Guid)
+		cmdBldr.AddRawSQLText(String.Format(" WHERE {0}=", SyncLogSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.GUID)))
+		cmdBldr.AddSQLParameter(SyncLogSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.GUID), syncLogGUID, DbType.Guid)
 
 		Dim rowsAffected As Integer = dao.DB.ExecuteNonQuery(cmdBldr.BuildDbCommand)
 		' False when no row has the given GUID.
@@ -275,7 +275,7 @@ Public Class SwitchSyncLog
 		Dim cmdBldr As New DAOHelper.DAOCommandBuilder(dao)
 
 		cmdBldr.AddRawSQLText("DELETE FROM SwitchSyncLog WHERE ")
-		cmdBldr.AddSQLExpression(CType(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SwitchSyncLogGUID, Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields).ToString, "=", SbySyncProjectGUID, DbType.Guid)
+		cmdBldr.AddSQLExpression(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.SyncProjectGUID.ToString, "=", SbySyncProjectGUID, DbType.Guid)
 		dao.DB.ExecuteNonQuery(cmdBldr.BuildDbCommand)
 	End Sub
 

@@ -6,8 +6,8 @@ Imports Unique.Utilities.Search
 Imports Unique.Utilities.DAO
 
 ''' <summary>
-''' Data access for task-list tasks, listed by ActionName. Each task is tied to its group
-''' through GroupGUID.
+''' Data access for task-list tasks, listed by Task_Name. Each task is tied to its group
+''' through TaskGroupGUID.
 ''' </summary>
 Public Class SystemTaskListTasks
     Inherits DAOBase
@@ -19,7 +19,7 @@ Public Class SystemTaskListTasks
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim p As DAOBaseHelper = New DAOBaseHelper(New Common.Actions.SystemTaskListTasks, "SystemTaskListTasks")
-        p.PrimarySortField = Common.Schema.SystemTaskListTasks.Fields.ActionName.ToString
+        p.PrimarySortField = Common.Schema.SystemTaskListTasks.Fields.Task_Name.ToString
         p.SourceSchema = New Common.Schema.SystemTaskListTasks
         p.Displays.List = "SystemTaskListTasks.List"
         p.ParentGuidFieldName = Common.Schema.SystemTaskListTasks.Fields.TaskGroupGUID.ToString

@@ -5,10 +5,10 @@ Imports Unique.UtilityBase
 Imports Unique.Utilities
 
 ''' <summary>
-''' DAO for asset reservations on a work order, sorted by StartDate. Its action keys use the
-''' plural "WorkOrderAssetReservations." prefix, unlike the class name.
+''' DAO for asset reservations on a work order, sorted by StartDate. Its class name and action keys use the
+''' plural "WorkOrderAssetReservations", unlike its schema class.
 ''' </summary>
-Public Class WorkOrderAssetReservation
+Public Class WorkOrderAssetReservations
 
     Inherits DAOBase
 
