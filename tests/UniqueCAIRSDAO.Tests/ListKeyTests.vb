@@ -9,15 +9,25 @@ Imports WindowsServiceController
 ''' a handler under the root its keys send; and a select field grouped by (GROUPBY).
 ''' </summary>
 Public Class ListKeyTests
-    Implements IClassFixture(Of DaoTestDatabase)
+    Implements IClassFixture(Of DaoTestDatabase), IDisposable
 
     Private ReadOnly m_db As DaoTestDatabase
 
     Public Sub New(db As DaoTestDatabase)
         m_db = db
+        NewSession()
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
                         "LandRadioType", "SwitchCard", "SetNotes", "CESRepairQueue", "WorkOrderAssetReservation")
+    End Sub
+
+    ''' <summary>The process signs in afresh on this class's database (the session of another class's database is dropped with it).</summary>
+    Private Shared Sub NewSession()
+        Unique.Utilities.BaseClass.WinMemoryGroup.Instance().Session.RemoveFromCache("PrivilegeSessionKey")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        NewSession()
     End Sub
 
     Private Function List(key As String, Optional parent As Guid? = Nothing) As DataTable
