@@ -47,8 +47,8 @@ Public Class ConferenceCallParticipantAssignment
         If Not IsNothing(rsParticipantMaster) Then
             ' Either the table or the agent column may be absent from the list result, so both
             ' are checked before the column is shown.
-            If Not IsNothing(rsParticipantMaster.Columns(ccParticipantAssignmentSchema.Fn(Schema.ConferenceCallParticipantAssignment.Fields.AGENTKEY))) Then
-                Unique.CAIRS.Common.Display.Properties.ColumnVisible(rsParticipantMaster.Columns(ccParticipantAssignmentSchema.Fn(Schema.ConferenceCallParticipantAssignment.Fields.AGENTKEY))) = True
+            If Not IsNothing(rsParticipantMaster.Columns(ccParticipantAssignmentSchema.Fn(Schema.ConferenceCallParticipantAssignment.Fields.ParticipantGUID))) Then
+                Unique.CAIRS.Common.Display.Properties.ColumnVisible(rsParticipantMaster.Columns(ccParticipantAssignmentSchema.Fn(Schema.ConferenceCallParticipantAssignment.Fields.ParticipantGUID))) = True
             End If
         End If
     End Sub
@@ -64,7 +64,7 @@ Public Class ConferenceCallParticipantAssignment
 
         ' Unlike the list, this assumes the detail result always holds the table and the agent
         ' column.
-        Unique.CAIRS.Common.Display.Properties.ColumnVisible(rsParticipantAssignmentMaster.Columns(ccParticipantAssignmentSchema.Fn(Schema.ConferenceCallParticipantAssignment.Fields.AGENTKEY))) = True
+        Unique.CAIRS.Common.Display.Properties.ColumnVisible(rsParticipantAssignmentMaster.Columns(ccParticipantAssignmentSchema.Fn(Schema.ConferenceCallParticipantAssignment.Fields.ParticipantGUID))) = True
 
     End Sub
 
@@ -80,10 +80,10 @@ Public Class ConferenceCallParticipantAssignment
     Private Sub ConvertConnectionTimeToZuluOrToLocal(ByVal drConfDetail As DataRow, ByVal ConvertToTime As ConvertTo)
         Dim s As New Schema.ConferenceCallParticipantAssignment()
         Dim dtConnectionTime As DateTime
-        dtConnectionTime = Utilities.IsItDBNull.GetDate(drConfDetail.Item(s.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CONNECTIONTIME)))
+        dtConnectionTime = Utilities.IsItDBNull.GetDate(drConfDetail.Item(s.Fn(Schema.ConferenceCallParticipantAssignment.Fields.Connect_Date_Time)))
         If Not dtConnectionTime = DateTime.MinValue Then
             If (ConvertToTime = ConvertTo.Zulu) Then
-                drConfDetail.Item(s.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CONNECTIONTIME_ZULU)) = dtConnectionTime.ToUniversalTime
+                drConfDetail.Item(s.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time)) = dtConnectionTime.ToUniversalTime
             End If
         End If
     End Sub

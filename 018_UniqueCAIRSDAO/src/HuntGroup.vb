@@ -30,7 +30,7 @@ Public Class HuntGroup
        ''' </summary>
        Private Shared Function Settings() As DAOBase.DAOBaseHelper
            Dim ht As New DAOBase.DAOBaseHelper(New Actions.HuntGroup, "HuntGroup")
-           ht.SourceSchema = New SwitchHuntGroup
+           ht.SourceSchema = New Schema.SwitchHuntGroup
 
            ht.Displays.InsertUpdate = "HuntGroup.InsertUpdate"
            ht.Displays.List = "HuntGroup.InsertUpdate"

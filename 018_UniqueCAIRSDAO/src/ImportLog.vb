@@ -14,7 +14,7 @@ Public Class ImportLog
     End Sub
 
     Private Shared Function Settings() As DAOBaseHelper
-        Dim settingsHelper As New DAOBaseHelper(New ImportDependencyQuery, "ImportDependencyQuery")
+        Dim settingsHelper As New DAOBaseHelper(New Common.Actions.ImportDependencyQuery, "ImportDependencyQuery")
         Return settingsHelper
     End Function
 

@@ -50,17 +50,16 @@ Public Class ServiceManagerConfiguration : Inherits DAOBase
 
     ''' <summary>
     ''' After the base list, four columns of ServiceManagerStatusView are marked as
-    ''' date-and-time. This list marks LastOnDt and StatusEndTimeUTC, while the status view
-    ''' marks LastRunStart and LastRunEnd. Each set must match its own schema.
+    ''' date-and-time: the same four status dates that the insert/update display marks.
     ''' </summary>
     Protected Overrides Sub DoList(ByVal p_modelState As Utilities.ModelState)
         MyBase.DoList(p_modelState)
         Dim ds As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
         Dim dt As DataTable = ds.Tables(0)
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.LastOnDt)))
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.StatusStartTimeUTC)))
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.StatusEndTimeUTC)))
-        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.NextRunStart)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.Status_Last_Updated_Date)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.Date_Last_Started)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.Date_Last_Completed)))
+        Common.Display.Properties.SetColumnToDateAndTime(dt.Columns(m_actionClass.DisplayList.SchemaRef.Fn(Schema.View.ServiceManagerStatusView.Fields.Next_Expected_Process_Run_Time)))
 
     End Sub
 

@@ -16,7 +16,7 @@ Public Class WorkFlow : Inherits DAOBase
     Private Shared Function GetSettings() As DAOBaseHelper
         Dim up As New Common.Actions.WorkFlow
         Dim rval As New DAOBaseHelper(up, "WorkFlow")
-        rval.SourceSchema = New WorkFlowMain
+        rval.SourceSchema = New Common.Schema.WorkFlowMain
         rval.Displays.InsertUpdate = "WorkFlow.InsertUpdate"
         rval.Displays.List = "WorkFlow.List"
         Return rval

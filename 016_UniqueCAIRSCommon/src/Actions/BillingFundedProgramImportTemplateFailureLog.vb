@@ -14,8 +14,7 @@ Namespace Actions
     Public Const List = ClassName & ".LIST"
 
     ''' <summary>
-    ''' Every IActionBasic key below returns the empty string, including ListKey. The List constant
-    ''' is therefore reachable only by name, not through the interface.
+    ''' Every IActionBasic key below but ListKey returns the empty string.
     ''' </summary>
     Private ReadOnly Property IActionBasic_DeleteKey As String Implements CoreBase.ActionBase.IActionBasic.DeleteKey
       Get
@@ -37,7 +36,7 @@ Namespace Actions
 
     Private ReadOnly Property IActionBasic_ListKey As String Implements CoreBase.ActionBase.IActionBasic.ListKey
       Get
-        Return String.Empty
+        Return List
       End Get
     End Property
 

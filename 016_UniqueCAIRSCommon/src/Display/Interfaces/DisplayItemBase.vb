@@ -15,9 +15,8 @@ Namespace Display.Interfaces
         Public ReadOnly Property OrderByClause As String
             Get
                 Dim lst As String() = Me.OrderByFields
-                ' If OrderByFields returns Nothing, Length throws NullReferenceException. An
-                ' override should return an empty array when there is no ordering.
-                If lst.Length = 0 Then Return String.Empty
+                ' Nothing or an empty array means no ordering.
+                If lst Is Nothing OrElse lst.Length = 0 Then Return String.Empty
                 ' The clause is padded with spaces so it can be appended to a query.
                 ' {"Name","Code"} gives " ORDER BY Name,Code ". The names are joined as given,
                 ' with no quoting.

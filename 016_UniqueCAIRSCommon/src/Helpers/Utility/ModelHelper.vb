@@ -16,10 +16,10 @@ Namespace Helpers.Utility
         Private Const DropdownGuidFilterHashSetKey As String = "DropdownGuidFilterHashSet"
 
         ''' <summary>
-        ''' The primary table is the first table of the DataSet under the model's "DataSet" key.
+        ''' The primary table is the first table of the DataSet under the model's "DataSet" key (a dropdown made without a model has none).
         ''' </summary>
         Public Shared Function GetPrimaryTable(ByVal p_modelState As ModelState, ByVal whenMissing As MissingReturnValueAction) As DataTable
-            Dim ds As DataSet = TryCast(p_modelState.HashTable(DataSetKey), DataSet)
+            Dim ds As DataSet = If(p_modelState Is Nothing, Nothing, TryCast(p_modelState.HashTable(DataSetKey), DataSet))
             If ds Is Nothing OrElse ds.Tables.Count = 0 Then
                 Select Case whenMissing
                     Case MissingReturnValueAction.ReturnNothing
@@ -52,7 +52,7 @@ Namespace Helpers.Utility
         ''' has one. Returns whether a condition was added.
         ''' </summary>
         Public Shared Function AddDropdownFilterGuidHashSetToSearch(ByVal p_modelState As ModelState, ByVal searchGroup As Group, ByVal fnGuid As String) As Boolean
-            Dim guidFilter As HashSet(Of Guid) = TryCast(p_modelState.HashTable(DropdownGuidFilterHashSetKey), HashSet(Of Guid))
+            Dim guidFilter As HashSet(Of Guid) = If(p_modelState Is Nothing, Nothing, TryCast(p_modelState.HashTable(DropdownGuidFilterHashSetKey), HashSet(Of Guid)))
             Return AddDropdownFilterGuidHashSetToSearch(guidFilter, searchGroup, fnGuid)
         End Function
 
