@@ -20,7 +20,7 @@ Public Class EmailLogging
             New CAIRS.Common.Actions.EmailLogging
 
         Dim so As DAOBaseHelper = New DAOBaseHelper(actionClass, "EmailLogging")
-        so.PrimarySortField = CAIRS.Common.Schema.View.EmailLoggingWithCount.Fields.SendTimeStamp.ToString
+        so.PrimarySortField = CAIRS.Common.Schema.View.EmailLoggingWithCount.Fields.Error_Date.ToString
         so.SourceSchema = New CAIRS.Common.Schema.View.EmailLoggingWithCount
         so.Displays.InsertUpdate = "EmailLogging.InsertUpdate"
         so.Displays.List = "EmailLogging.List"
