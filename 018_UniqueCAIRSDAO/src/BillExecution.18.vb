@@ -171,7 +171,7 @@ Partial Friend Class BillExecution
         End Function
 
         Private Function ExportToReportObject_DoExport(ByVal addressMustExist As Boolean, Optional ByVal pageCount As Integer = 0, Optional ByVal dtOverlay As DataTable = Nothing) As Infragistics.Documents.Report.Report
-            Dim localAddress As New Address
+            Dim localAddress As New Common.Schema.Address
             Dim localAddressRow As DataRow = LoadAccountAddress(addressMustExist, localAddress)
 
             ' This is set before BeginPDFExport starts the section.
@@ -211,7 +211,7 @@ Partial Friend Class BillExecution
             AddBandLine(bnd)
         End Sub
 
-        Protected Overridable Sub ExportToReportObject_DoExport_AddData(ByVal schAddress As Address, ByVal drAddress As DataRow, ByVal pageCount As Integer, ByVal dtOverlay As DataTable)
+        Protected Overridable Sub ExportToReportObject_DoExport_AddData(ByVal schAddress As Common.Schema.Address, ByVal drAddress As DataRow, ByVal pageCount As Integer, ByVal dtOverlay As DataTable)
 
             '  add report header items (awb logo, date, account number) 
             Me.ExportToPDF_AddHeader(m_docSectionPDF)
@@ -258,7 +258,7 @@ Partial Friend Class BillExecution
 
         End Sub
 
-        Protected Overridable Sub ExportToReportObject_DoExport_AddData_FirstSection(ByVal schAddress As Address, ByVal drAddress As DataRow)
+        Protected Overridable Sub ExportToReportObject_DoExport_AddData_FirstSection(ByVal schAddress As Common.Schema.Address, ByVal drAddress As DataRow)
 
             Dim section As Infragistics.Documents.Report.Band.IBand = m_docSectionPDF.AddBand
 

@@ -6,7 +6,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' List keys through the in-process dispatcher, one of each kind of mend: a key routed by an action
 ''' class's basic keys, a handler whose fields name their columns, a handler with no list display,
-''' a handler under the root its keys send; and a select field grouped by (GROUPBY).
+''' a handler under the root its keys send, the address handler written for its account keys; and a
+''' select field grouped by (GROUPBY).
 ''' </summary>
 Public Class ListKeyTests
     Implements IClassFixture(Of DaoTestDatabase), IDisposable
@@ -18,7 +19,7 @@ Public Class ListKeyTests
         NewSession()
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
-                        "LandRadioType", "SwitchCard", "SetNotes", "CESRepairQueue", "WorkOrderAssetReservation")
+                        "LandRadioType", "SwitchCard", "SetNotes", "CESRepairQueue", "WorkOrderAssetReservation", "Address", "BillingAccountAddressAssoc")
     End Sub
 
     ''' <summary>The process signs in afresh on this class's database (the session of another class's database is dropped with it).</summary>
@@ -78,6 +79,27 @@ Public Class ListKeyTests
 
         ' The item's reservations by other orders.
         Assert.Equal(1, DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AddressAccountKeysKeepTheAssignment()
+        Dim address As Guid = Guid.NewGuid, account As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO Address (GUID, Street) VALUES ('" & address.ToString & "', '1 Main St')")
+        Dim send = Function(key As String) As ModelState
+                       Dim ms As New ModelState(key)
+                       ms.HashTable("AddressGUID") = address
+                       ms.HashTable("BillingAccountGUID") = account
+                       WinServiceController.TransferControl(ms, True, False)
+                       Return ms
+                   End Function
+
+        send("Address.INSERT.ASSIGNTOACCOUNT")
+        Assert.Equal(1, send("Address.LIST.COUNTASSIGNED").HashTable("AddressCount"))
+        send("Address.DELETE.REMOVEFROMACCOUNT")
+        Assert.Equal(0, send("Address.LIST.COUNTASSIGNED").HashTable("AddressCount"))
+        ' An address that no account holds any more is cleaned up.
+        send("Address.DELETE.CLEANUP")
+        Assert.Equal(0, DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT COUNT(*) FROM Address"))
     End Sub
 
     <Fact>
