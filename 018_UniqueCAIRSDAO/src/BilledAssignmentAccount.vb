@@ -690,7 +690,7 @@ Public Class BilledAssignmentAccount
         Else
             ' Without the key, the charge type is read from the BilledAssignment row for GUID. It
             ' defaults to SetMain when the value cannot be read as a byte.
-            assnType = ConvHelper.TryByte(ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "BilledAssignment", fieldName, basAcctGuid, "GUID", False), DTO.Table.BilledAssignment.ItemType.SetMain) ' Need to use nothing,nothing,nothing due to the overload from DAOBase.
+            assnType = ConvHelper.TryByte(ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "BilledAssignment", Schema.BilledAssignment.Fields.Item_Type.ToString, basAcctGuid, "GUID", False), DTO.Table.BilledAssignment.ItemType.SetMain) ' Need to use nothing,nothing,nothing due to the overload from DAOBase.
         End If
 
         ' Stored back so that the model state carries the type that was used.

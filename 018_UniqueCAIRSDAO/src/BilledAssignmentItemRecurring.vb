@@ -34,7 +34,7 @@ Public Class BilledAssignmentItemRecurring
     Dim retVal As New DAOBaseHelper(m_actionClass, "Recurring cost billed assignment items")
 
     Dim fieldList As New Unique.CAIRS.Common.Schema.View.EquipmentServiceAssignedList
-    retVal.ParentGuidFieldName = fieldList.Fn(EquipmentServiceAssignedList.Fields.BilledAccount, False)
+    retVal.ParentGuidFieldName = fieldList.Fn(EquipmentServiceAssignedList.Fields.BillingAccountGUID, False)
     retVal.PrimarySortField = fieldList.Fn(EquipmentServiceAssignedList.Fields.ServiceYearMonth, False)
     retVal.SecondarySortField = fieldList.Fn(EquipmentServiceAssignedList.Fields.Charge, False)
 

@@ -36,9 +36,9 @@ Public Class CurrencyExchangeRate
         h.SourceSchema = New Unique.CAIRS.Common.Schema.CurrencyExchangeRateDetail
         h.Displays.InsertUpdate = "CurrencyExchangeRate.InsertUpdate"
         h.Displays.ListClass = m_actionClass.DisplayList
-        ' Rate rows are linked to their main record through Currency_Exchange_Rate_Main_GUID. The
+        ' Rate rows are linked to their main record through CurrencyExchangeRateMainGUID. The
         ' name comes from the display list's SchemaRef, so it matches the list's columns.
-        h.ParentGuidFieldName = m_actionClass.DisplayList.SchemaRef.Fn(CAIRS.Common.Schema.CurrencyExchangeRateDetail.Fields.Currency_Exchange_Rate_Main_GUID)
+        h.ParentGuidFieldName = m_actionClass.DisplayList.SchemaRef.Fn(CAIRS.Common.Schema.CurrencyExchangeRateDetail.Fields.CurrencyExchangeRateMainGUID)
 
 
         Return h

@@ -12,8 +12,8 @@ Public Class ConfigurationPackageFields
     Private Shared Function Settings() As DAOBaseHelper
         Dim ds As New DAOBaseHelper(New Actions.ConfigurationPackageFields, "Configuration Package Fields")
         ds.ParentGuidFieldName = Schema.ConfigurationPackageFields.Fields.PackageGUID.ToString
-        ds.PrimarySortField = Schema.ConfigurationPackageFields.Fields.Category.ToString
-        ds.SecondarySortField = Schema.ConfigurationPackageFields.Fields.Sequence.ToString & "," & Schema.ConfigurationPackageFields.Fields.CustomFieldLabel.ToString
+        ds.PrimarySortField = Schema.ConfigurationPackageFields.Fields.Sort_Position.ToString
+        ds.SecondarySortField = Schema.ConfigurationPackageFields.Fields.Display_Name.ToString
         ds.SourceSchema = New Schema.ConfigurationPackageFields
         ds.Displays.InsertUpdate = "ConfigurationPackageFields.List"
         ds.Displays.List = "ConfigurationPackageFields.List"

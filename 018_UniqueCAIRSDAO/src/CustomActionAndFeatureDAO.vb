@@ -122,7 +122,7 @@ Public Class SwitchFeaturesByPackageDetailed
     ' category together are returned.
     cmdBuilder.AddRawSQLText("SELECT * FROM " & sf.ViewName & " WHERE ")
 
-    cmdBuilder.AddSQLExpression(sf.Fn(Schema.View.SwitchFeaturesByPackageDetailed.Fields.SwitchFeaturesPackageGUID), "=", featurePkgGuid, DbType.Guid)
+    cmdBuilder.AddSQLExpression(sf.Fn(Schema.View.SwitchFeaturesByPackageDetailed.Fields.FeaturePkgGUID), "=", featurePkgGuid, DbType.Guid)
     cmdBuilder.AddRawSQLText(" AND ")
     cmdBuilder.AddSQLExpression(sf.Fn(Schema.View.SwitchFeaturesByPackageDetailed.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
     cmdBuilder.AddRawSQLText(" AND ")

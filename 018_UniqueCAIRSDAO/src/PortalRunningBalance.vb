@@ -27,7 +27,7 @@ Public Class PortalRunningBalance
             .SourceSchema = New Schema.View.PortalRunningBalance
             ' " DESC" is appended to the field name so the most recent billing period is
             ' listed first.
-            .PrimarySortField = Schema.View.PortalRunningBalance.Fields.BILLING_PERIOD.ToString() & " DESC"
+            .PrimarySortField = Schema.View.PortalRunningBalance.Fields.Effective_Date.ToString() & " DESC"
 
         End With
 
@@ -143,7 +143,7 @@ Public Class PortalRunningBalance
         bldr.AddRawSQLText("SELECT " & pSchema.Fn(schema.View.PortalRunningBalance.Fields.RunnningTotal))
         bldr.AddRawSQLText(" FROM " & pSchema.ViewName)
         bldr.AddRawSQLText(" WHERE ")
-        bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BILLING_PERIOD), " = ", recentdate, System.Data.DbType.Date)
+        bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.Effective_Date), " = ", recentdate, System.Data.DbType.Date)
         bldr.AddRawSQLText(" AND ")
         bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BillingAccountGUID), " = ", accountGuid, System.Data.DbType.Guid)
 
@@ -155,7 +155,7 @@ Public Class PortalRunningBalance
         Dim pSchema As New Schema.View.PortalRunningBalance
 
         'Get Max billing period for account
-        bldr.AddRawSQLText(" SELECT MAX(" & pSchema.Fn(schema.View.PortalRunningBalance.Fields.BILLING_PERIOD) & ") as maxdate")
+        bldr.AddRawSQLText(" SELECT MAX(" & pSchema.Fn(schema.View.PortalRunningBalance.Fields.Effective_Date) & ") as maxdate")
         bldr.AddRawSQLText(" FROM " & pSchema.ViewName)
         bldr.AddRawSQLText(" WHERE ")
         bldr.AddSQLExpression(pSchema.Fn(schema.View.PortalRunningBalance.Fields.BillingAccountGUID), " = ", accountGuid, System.Data.DbType.Guid)

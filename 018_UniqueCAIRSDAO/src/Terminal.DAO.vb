@@ -32,8 +32,8 @@ Public Class Terminal
 		' More detailed settings
 		' *******************************************************************
 		p_settings.ParentGuidFieldName = Schema.Terminal.Fields.BuildingGuid.ToString
-		p_settings.PrimarySortField = Schema.Terminal.Fields.Name.ToString
-		p_settings.SecondarySortField = Schema.Terminal.Fields.AddressName.ToString
+		p_settings.PrimarySortField = Schema.Terminal.Fields.Terminal_Name.ToString
+		p_settings.SecondarySortField = Schema.Terminal.Fields.Terminal_ID.ToString
 		p_settings.SourceSchema = New Schema.Terminal()
 
 		p_settings.Displays.InsertUpdate = "Terminal.InsertUpdate"
@@ -253,7 +253,7 @@ Public Class Terminal
 		cmd.AddRawSQLText(" FROM " + schemaTerminal.TableName)
 		cmd.AddRawSQLText(" WHERE ")
 		cmd.AddSQLExpression(schemaTerminal.Fn(Schema.Terminal.Fields.BuildingGuid), "=", BuildingGUID, Data.DbType.Guid)
-		cmd.AddRawSQLText(" ORDER BY " & schemaTerminal.TableName & "." & schemaTerminal.Fn(Schema.Terminal.Fields.Name))
+		cmd.AddRawSQLText(" ORDER BY " & schemaTerminal.TableName & "." & schemaTerminal.Fn(Schema.Terminal.Fields.Terminal_Name))
 
 		db.SelectCommand = cmd.BuildDbCommand
 		' The connection is left closed because Fill opens and closes it itself.
