@@ -69,7 +69,7 @@ Public Class SwitchSoftwareManagement
         v_DataSet.Merge(CType(v_ModState_SwitchFeatureSoftwareAssoc.HashTable("DataSet"), DataSet))
 
         Dim v_ModState_SwitchFeatureCode As New Utilities.ModelState("SwitchFeatureCode.LIST.GetDataForExport")
-        v_ModState_SwitchFeatureCode.HashTable.Add("DataTable", v_DataSet.Tables("SwitchFeatureSoftwareAssoc"))
+        v_ModState_SwitchFeatureCode.HashTable.Add("DataTable", v_DataSet.Tables(Schema.SwitchFeatureSoftwareAssociation.TblName))
         Dim v_SwitchFeatureCode_Process As New SwitchFeatureCode
 
         v_SwitchFeatureCode_Process.ProcessRequest(v_ModState_SwitchFeatureCode, m_UserPrivs)
@@ -299,7 +299,7 @@ Public Class SwitchSoftwareManagement
         ' SwitchFeatureSection must stay ahead of the tables that receive the section map.
         ' Tables not named here are never written by the import.
         Dim p_DependencyOrder As String() = {"SwitchSoftwareLoad", "SwitchFeatureSection",
-                                            "SwitchFeature", "SwitchFeatureCode", "SwitchFeatureSoftwareAssoc",
+                                            "SwitchFeature", "SwitchFeatureCode", Schema.SwitchFeatureSoftwareAssociation.TblName,
                                               "SwitchFeatureCodeCustomField", "SwitchFeatureCodeCustomFldList", "SwitchFeatureDependency"}
         Return p_DependencyOrder
 
@@ -321,7 +321,7 @@ Public Class SwitchSoftwareManagement
         v_DataSet = CType(v_ModState_SwitchFeatureSoftwareAssoc.HashTable("DataSet"), DataSet)
 
         Dim v_Group As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[OR])
-        For Each v_datarow As DataRow In v_DataSet.Tables("SwitchFeatureSoftwareAssoc").Rows
+        For Each v_datarow As DataRow In v_DataSet.Tables(Schema.SwitchFeatureSoftwareAssociation.TblName).Rows
             v_Group.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.SwitchFeatureCode.Fields.GUID.ToString, "=", v_datarow(Schema.SwitchFeatureSoftwareAssociation.Fields.Code_GUID.ToString), DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
         Next
 
@@ -442,7 +442,7 @@ Public Class SwitchSoftwareManagement
             ' Every table named in this method must be in the incoming DataSet even when
             ' unchanged. A missing one makes Tables(name) return Nothing, the call throws, and
             ' the whole save is rolled back.
-            If v_dsDelta.Tables("SwitchFeatureSoftwareAssoc").GetChanges(DataRowState.Deleted) Is Nothing Then
+            If v_dsDelta.Tables(Schema.SwitchFeatureSoftwareAssociation.TblName).GetChanges(DataRowState.Deleted) Is Nothing Then
                 'nothing to do
             Else
                 v_DAO = New SwitchFeatureSoftwareAssoc(v_trans)
@@ -451,7 +451,7 @@ Public Class SwitchSoftwareManagement
                 ' GetChanges returns Nothing when no row has the requested state, which is why
                 ' it is tested first. Otherwise it returns a new table owned by no DataSet, so
                 ' it can be added to v_ds.
-                v_ds.Tables.Add(v_dsDelta.Tables("SwitchFeatureSoftwareAssoc").GetChanges(DataRowState.Deleted))
+                v_ds.Tables.Add(v_dsDelta.Tables(Schema.SwitchFeatureSoftwareAssociation.TblName).GetChanges(DataRowState.Deleted))
 
                 v_MState.HashTable.Add("DataSet", v_ds)
                 v_DAO.ProcessRequest(v_MState, m_UserPrivs)
@@ -562,13 +562,13 @@ Public Class SwitchSoftwareManagement
 
             ' Only Added association rows are written here. Modified association rows are not
             ' sent by this method.
-            If v_dsDelta.Tables("SwitchFeatureSoftwareAssoc").GetChanges(DataRowState.Added) Is Nothing Then
+            If v_dsDelta.Tables(Schema.SwitchFeatureSoftwareAssociation.TblName).GetChanges(DataRowState.Added) Is Nothing Then
                 'nothing to do
             Else
                 v_DAO = New SwitchFeatureSoftwareAssoc(v_trans)
                 v_MState = New ModelState("SwitchFeatureSoftwareAssoc.INSERT")
                 v_ds = New DataSet
-                v_ds.Tables.Add(v_dsDelta.Tables("SwitchFeatureSoftwareAssoc").GetChanges(DataRowState.Added))
+                v_ds.Tables.Add(v_dsDelta.Tables(Schema.SwitchFeatureSoftwareAssociation.TblName).GetChanges(DataRowState.Added))
 
                 v_MState.HashTable.Add("DataSet", v_ds)
                 v_DAO.ProcessRequest(v_MState, m_UserPrivs)
