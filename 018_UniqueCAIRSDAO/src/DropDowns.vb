@@ -1042,12 +1042,12 @@ Public Class DropDowns
        End Function
 
        ''' <summary>
-       ''' Produces "SELECT DISTINCT T.Key as ValueKEY, T.L0 as DataVALUE, T.L1 FROM T". Every
+       ''' Produces "SELECT DISTINCT [T].Key as ValueKEY, [T].L0 as DataVALUE, [T].L1 FROM [T]" (a table name may hold spaces). Every
        ''' column carries the table prefix, extra lookup fields keep their own names, and
        ''' lookupFieldNames must hold at least one name.
        ''' </summary>
        Public Shared Sub BuildGenericDropdownSelectSql(ByVal sqlBuilder As DAOHelper.DAOCommandBuilder, ByVal valueKeyFieldName As String, ByVal lookupFieldNames As String(), ByVal tableName As String, Optional ByVal includeFROMClause As Boolean = True)
-           Dim tblNamePlusDot As String = tableName & "."
+           Dim tblNamePlusDot As String = "[" & tableName & "]."
            sqlBuilder.AddRawSQLText("SELECT DISTINCT ")
            sqlBuilder.AddRawSQLText(tblNamePlusDot)
            sqlBuilder.AddRawSQLText(valueKeyFieldName)
@@ -1068,7 +1068,7 @@ Public Class DropDowns
            ' Without the FROM clause, the caller must append its own FROM or JOIN text.
            If includeFROMClause Then
                sqlBuilder.AddRawSQLText(" FROM ")
-               sqlBuilder.AddRawSQLText(tableName)
+               sqlBuilder.AddRawSQLText("[" & tableName & "]")
            End If
 
        End Sub
@@ -1077,7 +1077,7 @@ Public Class DropDowns
        ''' two must stay in step.
        ''' </summary>
        Public Shared Sub BuildGenericDropdownSelectSql(ByVal sqlBuilder As CoreBase.Root.DAOCore.ICommandBuilder, ByVal valueKeyFieldName As String, ByVal lookupFieldNames As String(), ByVal tableName As String, Optional ByVal includeFROMClause As Boolean = True)
-           Dim tblNamePlusDot As String = tableName & "."
+           Dim tblNamePlusDot As String = "[" & tableName & "]."
            sqlBuilder.AddRawSQLText("SELECT DISTINCT ")
            sqlBuilder.AddRawSQLText(tblNamePlusDot)
            sqlBuilder.AddRawSQLText(valueKeyFieldName)
@@ -1097,18 +1097,18 @@ Public Class DropDowns
            End If
            If includeFROMClause Then
                sqlBuilder.AddRawSQLText(" FROM ")
-               sqlBuilder.AddRawSQLText(tableName)
+               sqlBuilder.AddRawSQLText("[" & tableName & "]")
            End If
 
        End Sub
 
        ''' <summary>
-       ''' Lists the key and every lookup field, e.g. " GROUP BY T.Key, T.L0, T.L1". The leading
+       ''' Lists the key and every lookup field, e.g. " GROUP BY [T].Key, [T].L0, [T].L1". The leading
        ''' space lets it follow other SQL text directly.
        ''' </summary>
        Public Shared Function BuildGenericDropdownGroupBySql(ByVal guidFieldName As String, ByVal lookupFieldNames As String(), ByVal tableName As String) As String
            Dim retVal As New System.Text.StringBuilder
-           Dim tblNamePlusDot As String = tableName & "."
+           Dim tblNamePlusDot As String = "[" & tableName & "]."
 
            retVal.Append(" GROUP BY ")
            retVal.Append(tblNamePlusDot)

@@ -116,4 +116,14 @@ Public Class ListKeyTests
         Assert.Matches("SELECT\s+Site\.Name AS Site_Name\s*,\s*COUNT\(Site\.GUID\)\s*AS Sets\s+FROM\s+Site\s+GROUP BY\s+\(Site\.Name\)", sql)
     End Sub
 
+    <Fact>
+    Public Sub DropdownOfATableNamedWithSpacesQuotesTheName()
+        DaoTestDatabase.Execute(m_db.ConnectionString, "CREATE TABLE [Switch Cards] (GUID uniqueidentifier, Card_Name nvarchar(50))")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO [Switch Cards] VALUES (NEWID(), 'Line card')")
+        Dim bld = DAOFactory.CreateSqlServerDAOManager(m_db.ConnectionString).CreateCommandBuilder()
+        DropDowns.BuildGenericDropdownSelectSql(bld, "GUID", {"Card_Name"}, "Switch Cards")
+
+        Assert.IsType(Of Guid)(DaoTestDatabase.Execute(m_db.ConnectionString, bld.BuildDbCommand().CommandText))
+    End Sub
+
 End Class
