@@ -48,8 +48,8 @@ Public Class AccountLatePaymentHistory
 		' Parent filtering uses the history table's ParentGUID, qualified through the view in
 		' the same way.
 		rVal.ParentGuidFieldName = table.Fn(Common.Schema.LatePaymentActionHistory.Fields.BillingAccountGUID)
-		rVal.Displays.InsertUpdate = GetType(AccountLatePaymentHistory).Name & ".InsertUpdate"
-		rVal.Displays.List = GetType(AccountLatePaymentHistory).Name & ".List"
+		rVal.Displays.InsertUpdate = Common.Display.Keys.LatePaymentHistory.InsertUpdate
+		rVal.Displays.List = Common.Display.Keys.LatePaymentHistory.List
 
 		Return rVal
 	End Function

@@ -895,7 +895,7 @@ Namespace Display
       Private Sub Fill_RepriceCallsRequest(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
         ' The source schema is ArchiveHistory, not a schema named for this class. It is set before
         ' the key check, as in Profile.
-        displaySchema.SourceSchema = New ArchiveHistory()
+        displaySchema.SourceSchema = New Schema.ArchiveHistory()
         Select Case displayKey
           Case List : Fill_RepriceCallsRequest_List(displaySchema, displayKey)
           ' Any key other than List, including "RepriceCallsRequest.InsertUpdate", is handed to
