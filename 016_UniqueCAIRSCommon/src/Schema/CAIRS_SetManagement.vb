@@ -30,7 +30,7 @@ Partial Public Class SetTypeBySwitchType
       m_DbFields = New DBFieldCollection
       With m_DbFields
          .Add(New DBField(TableName, Fields.GUID.ToString, False, GetType(Guid)))
-         .Add(New DBField(TableName, Fields.SetTypeGUID.ToString, False, GetType(Guid), , DbFieldDefault.DefaultZero, SetType.GUIDRelationship, , , "Identifies the Set Type selected."))
+         .Add(New DBField(TableName, Fields.SetTypeGUID.ToString, False, GetType(Guid), , , SetType.GUIDRelationship, , , "Identifies the Set Type selected."))
          ' A Byte holds 0 to 255, so every switch type used in the dropdown must fit that range.
          Dim pSwitchType As New DBField(TableName, Fields.SwitchType.ToString, False, GetType(Byte), , DbFieldDefault.DefaultZero, , , , , )
          pSwitchType.DropdownManager = DropdownManagerForSetTypeBySwitchType()
@@ -202,7 +202,7 @@ Partial Public Class SetTypeGroupAllowedHardFeature
       m_DbFields = New DBFieldCollection
       With m_DbFields
         .Add(New DBField(TableName, Fields.SetTypeBySwitchGUID.ToString, False, GetType(Guid)))
-         .Add(New DBField(TableName, Fields.CodeGuid.ToString, False, GetType(Guid), , DbFieldDefault.DefaultZero, , , , "Identifies the Hard Feature."))
+         .Add(New DBField(TableName, Fields.CodeGuid.ToString, False, GetType(Guid), , , , , , "Identifies the Hard Feature."))
          ' Both flags default to zero, so a newly allowed feature is neither an activator nor an
          ' indicator until one is set.
          .Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , "Allows the Hard Feature to act as an Activator."))
@@ -320,7 +320,7 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
       m_DbFields = New DBFieldCollection
       With m_DbFields
     .Add(New DBField(TableName, Fields.SetTypeBySwitchGUID.ToString, False, GetType(Guid)))
-         .Add(New DBField(TableName, Fields.CodeGuid.ToString, False, GetType(Guid), , DbFieldDefault.DefaultZero, , , , "Identifies the Soft Feature."))
+         .Add(New DBField(TableName, Fields.CodeGuid.ToString, False, GetType(Guid), , , , , , "Identifies the Soft Feature."))
          ' Both flags default to zero, so a newly allowed soft feature starts with neither role.
          .Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , "Allows the Soft Feature to act as an Activator."))
          .Add(New DBField(TableName, Fields.Allow_As_Indicator.ToString, False, GetType(Boolean), , DbFieldDefault.DefaultZero, , , , "Allows the Soft Feature to act as an Indicator."))
