@@ -98,9 +98,9 @@ Public Class SwitchConnectionKeyDefinition
     Dim bldr As New DAOHelper.DAOCommandBuilder(dao)
 
     'SELECT 
-    bldr.AddRawSQLText("SELECT " & sc.TableName & ".* ")
+    bldr.AddRawSQLText("SELECT [" & sc.TableName & "].* ")
     'FROM
-    bldr.AddRawSQLText(" FROM " & sc.TableName)
+    bldr.AddRawSQLText(" FROM [" & sc.TableName & "]")
 
     ' There is no WHERE and no parameter, so every row and column of the table is returned.
     cmd = bldr.BuildDbCommand(True)
