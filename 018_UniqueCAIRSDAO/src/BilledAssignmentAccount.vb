@@ -37,7 +37,7 @@ Public Class BilledAssignmentAccount
     Private Shared Function Settings() As DAOBaseHelper
         Dim helper As New DAOBaseHelper(New Actions.BilledAssignmentAccount, "Billed Assignment Account")
         ' Newest Call_Date first.
-        helper.PrimarySortField = BilledAssignmentAccounts.Fields.Call_Date.ToString & " DESC"
+        helper.PrimarySortField = BilledAssignmentAccounts.Fields.Billing_Start_Date.ToString & " DESC"
         helper.SourceSchema = New BilledAssignmentAccounts
         ' Rows are children of a BilledAssignment through BilledAssignmentGuid.
         helper.ParentGuidFieldName = BilledAssignmentAccounts.Fields.BilledAssignmentGuid.ToString
@@ -690,7 +690,7 @@ Public Class BilledAssignmentAccount
         Else
             ' Without the key, the charge type is read from the BilledAssignment row for GUID. It
             ' defaults to SetMain when the value cannot be read as a byte.
-            assnType = ConvHelper.TryByte(ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "BilledAssignment", fieldName, basAcctGuid, "GUID", False), DTO.Table.BilledAssignment.ItemType.SetMain) ' Need to use nothing,nothing,nothing due to the overload from DAOBase.
+            assnType = ConvHelper.TryByte(ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "BilledAssignment", Schema.BilledAssignment.Fields.Item_Type.ToString, basAcctGuid, "GUID", False), DTO.Table.BilledAssignment.ItemType.SetMain) ' Need to use nothing,nothing,nothing due to the overload from DAOBase.
         End If
 
         ' Stored back so that the model state carries the type that was used.

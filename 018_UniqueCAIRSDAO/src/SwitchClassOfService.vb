@@ -23,7 +23,7 @@ Public Class SwitchClassOfService
   Private Shared Function Settings() As DAOBaseHelper
     Dim m_settings As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchClassOfService, "Switch Class of Service")
     With m_settings
-      .PrimarySortField = Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Name.ToString
+      .PrimarySortField = Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString
       .ParentGuidFieldName = Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.SwitchGUID.ToString
       .SourceSchema = New Unique.CAIRS.Common.Schema.SwitchClassOfService
       .Displays.InsertUpdate = "SwitchClassOfService.InsertUpdate"
@@ -98,9 +98,9 @@ Public Class SwitchConnectionKeyDefinition
     Dim bldr As New DAOHelper.DAOCommandBuilder(dao)
 
     'SELECT 
-    bldr.AddRawSQLText("SELECT " & sc.TableName & ".* ")
+    bldr.AddRawSQLText("SELECT [" & sc.TableName & "].* ")
     'FROM
-    bldr.AddRawSQLText(" FROM " & sc.TableName)
+    bldr.AddRawSQLText(" FROM [" & sc.TableName & "]")
 
     ' There is no WHERE and no parameter, so every row and column of the table is returned.
     cmd = bldr.BuildDbCommand(True)
