@@ -28,6 +28,8 @@ Public NotInheritable Class DaoTestDatabase
         End Try
         Execute(m_server.ConnectionString, "CREATE DATABASE [" & m_name & "]")
         Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = ConnectionString
+        ' The process signs in afresh on each test class's database (another class's user is gone with its database).
+        Unique.Utilities.BaseClass.WinMemoryGroup.Instance().Session.RemoveFromCache("PrivilegeSessionKey")
     End Sub
 
     Public Shared Function Execute(ByVal connection As String, ByVal sql As String) As Object
