@@ -266,7 +266,7 @@ Partial Public Class ConfiguredSetDevice
       End If
     End Using
     ' When no row matches or SwitchGuid is null, the result is Guid.Empty.
-    Return Guid.Empty
+    Return System.Guid.Empty
   End Function
 
   Protected Overrides Sub DoSelect(ByVal p_modelState As ModelState)

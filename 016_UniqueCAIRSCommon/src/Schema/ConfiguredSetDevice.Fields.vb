@@ -38,6 +38,8 @@ Namespace Schema
                 SetSpanId
                 Platform
                 Tn
+                ' The set's billed assignment (BilledAssignmentSetMainAssoc), named by 018 ConfiguredSetDevice's work-order component insert.
+                BilledAssgn_GUID
             End Enum
         End Class
     End Class

@@ -79,6 +79,9 @@ Namespace Schema
                 ' The directory line's own GUID, under the name the client reads (Fields.DirectoryLineGUID);
                 ' the loop below skips the line's GUID because SetMain's GUID already holds that name.
                 DBFields.AddWithoutRelationship(sch_DirectoryLine.Fld(DirectoryLine.Fields.GUID), Fields.DirectoryLineGUID.ToString)
+                ' The set's billed assignment (a set has at most one: SetMainGUID is unique there).
+                Dim sch_BilledAssignmentSetMainAssoc As New BilledAssignmentSetMainAssoc
+                DBFields.AddWithoutRelationship(sch_BilledAssignmentSetMainAssoc.DBFieldItem(BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID), Fields.BilledAssgn_GUID.ToString)
                 ' After the explicit columns, each table's remaining fields are appended, skipping
                 ' any PermName already present. The first table to supply a name wins:
                 ' DirectoryLineProperties, then SetMain, then DirectoryLine. So a name present in
@@ -162,6 +165,8 @@ Namespace Schema
                                       tblV.DirectoryLine.FnDirLinePropsGUID(True), tblV.DirectoryLineProperties.FnGUID(True), _
                                       tblV.CallPickUpGroupMember.TableOrViewName, tblV.SetButton.FnGUID(True), _
                                       tblV.CallPickUpGroupMember.FnSetButtonGUID(True)))
+                    Dim billedAssoc As New BilledAssignmentSetMainAssoc
+                    sql.Append(Utilities.ADOMod.SQLLeftOuterJoin(tblV.SetMain.TableOrViewName, tblV.SetMain.FnGUID(False), billedAssoc.TableName, billedAssoc.Fn(BilledAssignmentSetMainAssoc.Fields.SetMainGUID)))
                     Return sql.ToString
                 End Get
             End Property

@@ -98,6 +98,7 @@ Namespace Schema
             CreateDate
             CreateWho
             SortKey
+            DirectoryLineGUIDV2
             CallForwardAllNumber
             CallForwardBusyNumber
             CallForwardNoAnswerNumber

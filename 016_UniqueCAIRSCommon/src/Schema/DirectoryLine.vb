@@ -197,6 +197,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.CreateDate.ToString, False, GetType(Date), p_fieldDescription:="The Create Date of the directory line (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.CreateWho.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Create Who of the directory line (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.SortKey.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The Sort Key of the directory line (named by the client's set management)."))
+            ' 1 marks a line listed as assigned (018 DirectoryNumberAssigned lists the lines with it set).
+            m_DbFields.Add(New DBField(TableName, Fields.DirectoryLineGUIDV2.ToString, False, GetType(Int16), p_fieldDescription:="1 when the line is listed as an assigned directory number."))
             m_DbFields.Add(New DBField(TableName, Fields.CallForwardAllNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Call Forward All Number of the directory line (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.CallForwardBusyNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Call Forward Busy Number of the directory line (named by the client's set management)."))
             m_DbFields.Add(New DBField(TableName, Fields.CallForwardNoAnswerNumber.ToString, False, GetType(String), p_maxLength:=40, p_fieldDescription:="The Call Forward No Answer Number of the directory line (named by the client's set management)."))

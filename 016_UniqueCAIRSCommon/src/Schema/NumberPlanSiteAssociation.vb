@@ -33,6 +33,7 @@ Namespace Schema
             GUID
             NumberPlanGUID
             SiteGUID
+            SiteDigits
         End Enum
         Public ReadOnly Property TableName() As String Implements IClsDataDefinition.TableOrViewName, Unique.CAIRS.Common.Schema.Interfaces.IClsSiteAssociationSchema.TableName
             Get
@@ -76,6 +77,7 @@ Namespace Schema
             ' SiteGUID is required, so an association cannot exist without a site.
             m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString(), True, GetType(System.Guid),, DbFieldDefault.NotSpecified, Site.GUIDRelationship(Nothing, False),,,
                                        "Identifies the Site for the Association with the Dial Plan Site."))
+            m_DbFields.Add(New DBField(TableName, Fields.SiteDigits.ToString(), False, GetType(System.String), 20, , , , , "The digits of the site's numbers in the number plan."))
 
             Return m_DbFields
         End Function

@@ -41,6 +41,7 @@ Namespace Schema
                 Site
                 Switch_Name
                 Organization_Name
+                LastUpdatedActualDate
             End Enum
 
             Private Shared m_DbFields As DBFieldCollection
@@ -166,6 +167,7 @@ Namespace Schema
                 m_DbFields.Add(New DBField(siteTB.TableName, siteTB.Fn(Site.Fields.Site), Fields.Site.ToString, GetType(System.String)))
                 m_DbFields.Add(New DBField(switchTB.TableName, switchTB.Fn(Switch.Fields.Switch_Name), Fields.Switch_Name.ToString, GetType(System.String)))
                 m_DbFields.Add(New DBField(orgTB.TableName, orgTB.Fn(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString, GetType(System.String)))
+                m_DbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.LastUpdatedActualDate), Fields.LastUpdatedActualDate.ToString, GetType(DateTime)))
 
                 Return m_DbFields
             End Function

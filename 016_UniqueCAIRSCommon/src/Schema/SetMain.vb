@@ -140,6 +140,8 @@ Partial Public Class SetMain
         m_DbFields.Add(SchemaFeatureKeyMapGUID)
 
         m_DbFields.Add(New DBField(TableName, Fields.PendingScripts.ToString, False, GetType(System.Data.SqlTypes.SqlBinary)))
+        ' When the set's pending scripts were last updated (the PendingScriptsSets list is sorted by it, newest first).
+        m_DbFields.Add(New DBField(TableName, Fields.LastUpdatedActualDate.ToString, False, GetType(DateTime), , , , , , "When the pending scripts of the set were last updated."))
 
         ' replaces TroubleCodeCode and TroubleCodeSystem.
         m_DbFields.Add(New DBField(TableName, Fields.Trouble_Restoration_Priority.ToString, False, GetType(System.String), 50))
@@ -1119,6 +1121,7 @@ Partial Public Class SetMain
         PortDescription
         FeatureKeyMapGUID
         PendingScripts
+        LastUpdatedActualDate
         Trouble_Restoration_Priority
         IP_Address
         MAC_Address

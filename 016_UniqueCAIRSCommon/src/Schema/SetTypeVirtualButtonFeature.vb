@@ -27,6 +27,7 @@ Namespace Schema
 			CodeGUID
 			Allow_As_Activator
 			Allow_As_Indicator
+			GUID
 		End Enum
 
 #End Region
@@ -41,6 +42,8 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.CodeGUID.ToString, True, GetType(Guid), , , , , DBField.SqlAggregateType.None, "Identifies the Set Type Virtual Button Feature."))
 			m_DbFields.Add(New DBField(TableName, Fields.Allow_As_Activator.ToString, True, GetType(Boolean), , , , , DBField.SqlAggregateType.None, "Provides the Button Feature the ability to act as an Activator."))
 			m_DbFields.Add(New DBField(TableName, Fields.Allow_As_Indicator.ToString, True, GetType(Boolean), , , , , DBField.SqlAggregateType.None, "Provides the Button Feature the ability to act as an Indicator."))
+			' The row's own key, which 018 SetTypeVirtualButtonFeature selects, updates and deletes by.
+			m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuid))
 
 			Return m_DbFields
 		End Function

@@ -45,6 +45,8 @@ Partial Public Class SwitchFeature
 												   Nothing, DBField.SqlAggregateType.None, _
 												   "Provides the Feature Name for the currently selected Feature.", _
 												   False))
+		' Named by 018 SetTypeVirtualButtonFeature's feature drop-down over SwitchFeature.
+		m_DbFields.Add(New DBField(TableName, Fields.feature_notes.ToString, False, GetType(String), 255, , , , , "Notes on the feature."))
 
 
 		Return m_DbFields
@@ -55,6 +57,7 @@ Partial Public Class SwitchFeature
 	Public Enum Fields
 		GUID
 		Feature_Name
+		feature_notes
 	End Enum
 
 

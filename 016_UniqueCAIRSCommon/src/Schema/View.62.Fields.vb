@@ -40,6 +40,8 @@ Namespace Schema
                 SiteGUID
                 Date_Last_Deleted
                 Months_Before_Reuse
+                ' The site's digits in the number plan (NumberPlanSiteAssociation), the default sort of 018 DirectoryNumberLookup.
+                SiteDigits
             End Enum
         End Class
     End Class

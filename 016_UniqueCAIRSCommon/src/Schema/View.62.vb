@@ -41,6 +41,7 @@ Namespace Schema
                 ' this view's field name, rather than building a new DBField.
                 m_DbFields.Add(DirNumBySwitch.ViewFieldItem(View.DirectoryNumberBySwitch.Fields.Date_Last_Deleted), View.DirectoryNumberBySwitchAndSite.Fields.Date_Last_Deleted.ToString)
                 m_DbFields.Add(DirNumBySwitch.ViewFieldItem(View.DirectoryNumberBySwitch.Fields.Months_Before_Reuse), View.DirectoryNumberBySwitchAndSite.Fields.Months_Before_Reuse.ToString)
+                m_DbFields.Add(New DBField(numPlanSiteAssociation.TableName, numPlanSiteAssociation.Fn(NumberPlanSiteAssociation.Fields.SiteDigits), View.DirectoryNumberBySwitchAndSite.Fields.SiteDigits.ToString, GetType(System.String)))
 
                 Return m_DbFields
             End Function

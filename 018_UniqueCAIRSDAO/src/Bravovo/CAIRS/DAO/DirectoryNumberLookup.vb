@@ -280,8 +280,8 @@ Namespace Global.Unique.CAIRS.DAO
             Dim switchGuid As Guid = Utilities.GuidHelper.ObjectToGuid(modState.HashTable.Item("SwitchGUID"))
             Dim groupGuid As Guid = Utilities.GuidHelper.ObjectToGuid(modState.HashTable.Item("NumberPlanGroupGuid"))
 
-            Dim holdingField As String = Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.HoldingExpiresOn.ToString
-            Dim holdingDuration As String = Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.ReservedHoldingTimeInMonths.ToString
+            Dim holdingField As String = Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Date_Last_Deleted.ToString
+            Dim holdingDuration As String = Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Months_Before_Reuse.ToString
 
             Dim cmd As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
 
@@ -299,14 +299,14 @@ Namespace Global.Unique.CAIRS.DAO
             ' Rows with Status 2 are left out even when they are Unassigned.
             cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Status.ToString, "<>", 2, DbType.Int32)
             cmd.AddRawSQLText(" AND (")
-            ' A NULL HoldingExpiresOn means no hold was recorded, so the number is eligible at
+            ' A NULL Date_Last_Deleted means no hold was recorded, so the number is eligible at
             ' once.
             cmd.AddRawSQLText(holdingField & " is NULL ")
             cmd.AddRawSQLText(" OR (")
             cmd.AddRawSQLText(holdingField & " is NOT NULL ")
             cmd.AddRawSQLText(" AND ")
-            ' A hold counts as lapsed only once ReservedHoldingTimeInMonths months have passed
-            ' after HoldingExpiresOn. With 3 months, a number whose HoldingExpiresOn is three
+            ' A hold counts as lapsed only once Months_Before_Reuse months have passed
+            ' after Date_Last_Deleted. With 3 months, a number whose Date_Last_Deleted is three
             ' months ago today or less is still withheld. Both names are schema column names
             ' joined into the SQL text, not parameters.
             cmd.AddRawSQLText(" DATEADD(Month," & holdingDuration & "," & holdingField & ") < GetDate() ")
@@ -323,8 +323,8 @@ Namespace Global.Unique.CAIRS.DAO
             Dim switchGuid As Guid = Utilities.GuidHelper.ObjectToGuid(modState.HashTable.Item("SwitchGUID"))
             Dim groupGuid As Guid = Utilities.GuidHelper.ObjectToGuid(modState.HashTable.Item("NumberPlanGroupGuid"))
 
-            Dim holdingField As String = Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.HoldingExpiresOn.ToString
-            Dim holdingDuration As String = Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.ReservedHoldingTimeInMonths.ToString
+            Dim holdingField As String = Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Date_Last_Deleted.ToString
+            Dim holdingDuration As String = Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Months_Before_Reuse.ToString
 
             Dim cmd As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dao)
 

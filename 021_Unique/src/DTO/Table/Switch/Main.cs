@@ -127,6 +127,8 @@ namespace Unique.DTO.Table.Switch
 		DMS1000 = 60,
 		AXE = 61,
 		E10 = 62,
-		GeneralSwitch = 63
+		GeneralSwitch = 63,
+		// Named by 018 DirectoryNumberLookup (an embedded VoIP switch, listed like a soft switch); the next free value.
+		Embedded = 64
 	}
 }
