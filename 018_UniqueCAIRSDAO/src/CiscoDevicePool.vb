@@ -87,8 +87,8 @@ Public Class CiscoDevicePool : Inherits DAOBase
         Dim switchGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
         Dim sch As New DTO.Table.CiscoDevicePool.SchemaName
         Dim args As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists
-        args.OrderByDefaultList.Add(New DAODataCommand.SortItem(sch.FnDevicePool(strIncludeTableName:=False)))
-        args.SearchGroup.Items.Add(New Item(sch.FnSwitchGUID(strIncludeTableName:=False), "=", switchGuid, DbType.Guid, ""))
+        args.OrderByDefaultList.Add(New DAODataCommand.SortItem(sch.FnDevicePool(includeTableName:=False)))
+        args.SearchGroup.Items.Add(New Item(sch.FnSwitchGUID(includeTableName:=False), "=", switchGuid, DbType.Guid, ""))
         Dim dbPools As List(Of DTO.Table.CiscoDevicePool.DTOBasic) = DAODataCommand.CommonQuery(Of DTO.Table.CiscoDevicePool.DTOBasic).List(args)
         p_modelState.HashTable("DTOList") = dbPools
     End Sub

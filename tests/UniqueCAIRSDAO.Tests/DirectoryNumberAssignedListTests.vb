@@ -23,24 +23,23 @@ Public Class DirectoryNumberAssignedListTests
         Dim sql As String = "INSERT INTO Site (GUID, Site) VALUES ('{0}', 'North');" &
                             "INSERT INTO SetMain (GUID, SiteGUID) VALUES ('{1}', '{0}');"
         DaoTestDatabase.Execute(m_db.ConnectionString, String.Format(sql, site, setId))
-        Dim assigned As Guid = AddLine(setId, "5550101", 1)
-        Dim other As Guid = AddLine(setId, "5550102", 0)
+        AddLine(setId, "5550101", 1)
+        AddLine(setId, "5550102", 0)
         Dim ms As New ModelState("DirectoryNumberAssigned.LIST")
 
         WinServiceController.TransferControl(ms, True, False)
 
         Dim listed As DataTable = DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0)
-        Assert.Equal({assigned}, listed.Rows.Cast(Of DataRow).Select(Function(r) CType(r("GUID"), Guid)).ToArray())
+        Assert.Equal({"5550101"}, listed.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Directory_Number"))).ToArray())
     End Sub
 
     ''' <summary>A directory line on a new button of the set, on a new listing with the given number.</summary>
-    Private Function AddLine(setId As Guid, number As String, assignedFlag As Integer) As Guid
+    Private Sub AddLine(setId As Guid, number As String, assignedFlag As Integer)
         Dim listing As Guid = Guid.NewGuid, button As Guid = Guid.NewGuid, line As Guid = Guid.NewGuid
-        Dim sql As String = "INSERT INTO NumberPlanListing (GUID, Directory_Number) VALUES ('{0}', '{3}');" &
+        Dim sql As String = "INSERT INTO NumberPlanListing (GUID, NumberPlanGUID, Directory_Number, Number_Type) VALUES ('{0}', '{6}', '{3}', 0);" &
                             "INSERT INTO SetButton (GUID, SetGUID) VALUES ('{1}', '{4}');" &
                             "INSERT INTO DirectoryLine (GUID, NumberPlanListingGUID, SetButtonGUID, DirectoryLineGUIDV2) VALUES ('{2}', '{0}', '{1}', {5})"
-        DaoTestDatabase.Execute(m_db.ConnectionString, String.Format(sql, listing, button, line, number, setId, assignedFlag))
-        Return line
-    End Function
+        DaoTestDatabase.Execute(m_db.ConnectionString, String.Format(sql, listing, button, line, number, setId, assignedFlag, Guid.NewGuid))
+    End Sub
 
 End Class

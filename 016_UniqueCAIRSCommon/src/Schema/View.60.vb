@@ -165,6 +165,11 @@ Namespace Schema
 				db.NameInView = Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Site.ToString
 				m_DbFields.Add(db)
 
+				' The last two AdditionalFields, which the list display names (read-only, hidden); no table
+				' holds them, so the view gives them as nullable (NULL) columns.
+				m_DbFields.Add(New DBField(String.Empty, "NULL", Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.Derived_Admin_Status.ToString, GetType(System.String)))
+				m_DbFields.Add(New DBField(String.Empty, "NULL", Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.DVT_Reservation_Date.ToString, GetType(System.DateTime)))
+
 				Return m_DbFields
 			End Function
 
