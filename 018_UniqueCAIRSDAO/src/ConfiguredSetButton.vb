@@ -211,10 +211,10 @@ Public Class ConfiguredSetButton
         Dim btnId As Guid
         Dim confSetBtnSchema As New Schema.View.ConfiguredSetButton
         For Each row As DataRow In ds.Tables(confSetBtnSchema.ViewName).Rows
-            Dim buttonIndex As Integer = CInt(row(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.SetButtonIndex, False)))
+            Dim buttonIndex As Integer = CInt(row(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.Button_Number, False)))
             If buttonIndex < smallestIndex Then
                 smallestIndex = buttonIndex
-                btnId = DirectCast(row(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonGUID, False)), Guid)
+                btnId = DirectCast(row(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.GUID, False)), Guid)
             End If
         Next
 
@@ -341,7 +341,7 @@ Public Class ConfiguredSetButton
     Private Sub AddDefaults(ByVal tbl As DataTable)
         Dim confSetButtonSchema As New Schema.View.ConfiguredSetButton
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = 0
-        Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.SetButtonIndex, False))) = 0
+        Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.Button_Number, False))) = 0
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonOption, False))) = 0
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonDeviceType, False))) = 0
         Common.Display.Properties.ColumnDefaultValue(tbl.Columns(confSetButtonSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ApplicationKey, False))) = "Single"
@@ -360,7 +360,7 @@ Public Class ConfiguredSetButton
         ' buttons on properties A plus one deleted button on A gives lineCnt 3 and dirPropCnt 1 +
         ' 1 = 2.
         lineCnt = (From n As DataRow In buttons.Select Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number).Count + (From n As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(n(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number).Count
-        dirPropCnt = (From p As DataRow In buttons.Select() Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select GuidHelper.ObjectToGuid(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)))).Distinct.Count + (From p As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False), DataRowVersion.Original), Guid)).Distinct.Count
+        dirPropCnt = (From p As DataRow In buttons.Select() Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select GuidHelper.ObjectToGuid(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False)))).Distinct.Count + (From p As DataRow In buttons.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(p(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False), DataRowVersion.Original), Guid)).Distinct.Count
     End Sub
 
     Private Sub InsertUpdateNumber(ByVal btn As DataRow, ByVal dirLine As DataRow, ByVal dirLineProp As DataRow)
@@ -374,7 +374,7 @@ Public Class ConfiguredSetButton
             Dim dirLineFields As IEnumerable(Of Utilities.DBField) = From f In confSetBtnSchema.ViewFields Where f.TableName = dirLineSch.TableName
             For Each field As Utilities.DBField In dirLineFields
                 If field.PermName = "GUID" Then
-                    dirLineProp(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False))
+                    dirLineProp(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False))
                 Else
                     dirLineProp(field.PermName) = btn(field.PermName)
                 End If
@@ -441,7 +441,7 @@ Public Class ConfiguredSetButton
             If onePropToLine OrElse addedProp Then
                 modState = New Utilities.ModelState("DirectoryLineProperties.SELECT")
                 modState.HashTable.Add("NoDropDown", True)
-                modState.HashTable.Add("GUID", button(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)))
+                modState.HashTable.Add("GUID", button(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False)))
                 Dim dirLinePropsDao As New NewDirectoryLineProperties
                 dirLinePropsDao.ProcessRequest(modState, m_UserPrivs)
                 Dim dirLinePropsRow As DataRow = modState.GetValueFromHash(Of DataSet)("DataSet").Tables(0).Rows(0)
@@ -744,8 +744,8 @@ Public Class ConfiguredSetButton
         dirLineDao2.DoUpdate_SetDateLastDeletedForNumberPlanListing(
             otherDelete.Select(Function(r) CType(r(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGuid, False), DataRowVersion.Original), Guid)).ToList())
 
-        Dim savedDirLnPROPS As IEnumerable(Of Guid) = (From btn As DataRow In btnTable.Select Where btn.RowState <> DataRowState.Deleted AndAlso CInt(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False)), Guid)).Distinct
-        Dim deletedLnPROPS As IEnumerable(Of Guid) = (From d As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineTypeProperties, False), DataRowVersion.Original), Guid)).Distinct
+        Dim savedDirLnPROPS As IEnumerable(Of Guid) = (From btn As DataRow In btnTable.Select Where btn.RowState <> DataRowState.Deleted AndAlso CInt(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False)), Guid)).Distinct
+        Dim deletedLnPROPS As IEnumerable(Of Guid) = (From d As DataRow In btnTable.Select(String.Empty, String.Empty, DataViewRowState.Deleted) Where CInt(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False), DataRowVersion.Original)) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Select CType(d(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False), DataRowVersion.Original), Guid)).Distinct
         For Each propGuid As Guid In deletedLnPROPS
             ' A properties record is deleted only when no remaining Number button still uses it,
             ' so shared records survive while any line references them.
@@ -848,7 +848,7 @@ Public Class ConfiguredSetButton
             Dim numberPlanGuid As Guid = numberPlanLstDao.GetNumberPlanGUIDByNumberPlanListingGUID(numberPlanListingGuid, Nothing, Nothing)
             Dim numberPlanType As Byte = numberPlanDao.GetNumberPlanTypeByNumberPlanGUID(numberPlanGuid, Nothing, Nothing)
             Dim isStdNumber As Boolean = False
-            If numberPlanType = NumberPlan.NumberPlanTypes.STDNumberPlan Then
+            If numberPlanType = Unique.DTO.Table.NumberPlanMain.DialPlanType.Standard Then
                 isStdNumber = True
             End If
             Dim switchGuid As Guid = setMainDao.GetSwitchGuidBySetMainGuid(setMainGuid, Connection, Transaction)
@@ -861,7 +861,7 @@ Public Class ConfiguredSetButton
                 End If
 
             Else
-                If mdo.Action = Common.ModifiedAnalogAppearance.AddOrDelete.DeleteAction Then
+                If mdo.Action = Common.ModifiedAnalogAppearance.AddOrDelete.Delete Then
                     setMainDao.UpdateHybridStatus(setMainGuid, switchGuid, True, Connection, Transaction)
                 Else
                     setMainDao.UpdateHybridStatus(setMainGuid, switchGuid, False, Connection, Transaction)
@@ -997,7 +997,7 @@ Public Class ConfiguredSetButton
         Dim intFields As IEnumerable(Of Utilities.DBField) = From f In confSetBtnSchema.ViewFields Where f.TableName = intSchema.TableName
         For Each field As Utilities.DBField In intFields
             If field.PermName = "GUID" Then
-                int(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonIntercomGuid, False))
+                int(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.IntercomGroupMemberGUID, False))
             Else
                 int(field.PermName) = btn(field.PermName)
             End If
@@ -1008,7 +1008,7 @@ Public Class ConfiguredSetButton
     End Sub
 
     Private Sub DoIntercomGroupManagement(ByVal buttons As DataTable, ByVal delete As Boolean)
-        DoGroupManagement(buttons, delete, New Common.Actions.IntercomGroupMember, New IntercomGroupMember, New Schema.IntercomGroupMember, Schema.View.ConfiguredSetButton.Fields.ButtonIntercomGuid.ToString, Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom, AddressOf InsertIntercom, Schema.View.ConfiguredSetButton.Fields.IntercomGroupMemberGuid.ToString)
+        DoGroupManagement(buttons, delete, New Common.Actions.IntercomGroupMember, New IntercomGroupMember, New Schema.IntercomGroupMember, Schema.View.ConfiguredSetButton.Fields.IntercomGroupMemberGUID.ToString, Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Intercom, AddressOf InsertIntercom, Schema.View.ConfiguredSetButton.Fields.IntercomGroupMemberGuid.ToString)
     End Sub
 
     Private Sub InsertCpu(ByVal btn As DataRow, ByVal cpu As DataRow)
@@ -1017,7 +1017,7 @@ Public Class ConfiguredSetButton
         Dim accFields As IEnumerable(Of Utilities.DBField) = From f In confSetBtnSchema.ViewFields Where f.TableName = accSch.TableName
         For Each field As Utilities.DBField In accFields
             If field.PermName = "GUID" Then
-                cpu(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonCPUGuid, False))
+                cpu(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.CallPickUpGroupMemberGUID, False))
             Else
                 cpu(field.PermName) = btn(field.PermName)
             End If
@@ -1026,7 +1026,7 @@ Public Class ConfiguredSetButton
     End Sub
 
     Private Sub DoCpuGroupManagment(ByVal buttons As DataTable, ByVal delete As Boolean)
-        DoGroupManagement(buttons, delete, New Common.Actions.CallPickUpGroupMember, New CallPickUpGroupMember, New Schema.CallPickUpGroupMember, Schema.View.ConfiguredSetButton.Fields.ButtonCPUGuid.ToString, Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU, AddressOf InsertCpu, Schema.View.ConfiguredSetButton.Fields.CallPickupGroupMemberGuid.ToString)
+        DoGroupManagement(buttons, delete, New Common.Actions.CallPickUpGroupMember, New CallPickUpGroupMember, New Schema.CallPickUpGroupMember, Schema.View.ConfiguredSetButton.Fields.CallPickUpGroupMemberGUID.ToString, Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU, AddressOf InsertCpu, Schema.View.ConfiguredSetButton.Fields.CallPickupGroupMemberGuid.ToString)
     End Sub
 
     Private Sub InsertAcd(ByVal btn As DataRow, ByVal acd As DataRow)
@@ -1035,7 +1035,7 @@ Public Class ConfiguredSetButton
         Dim acdFields As IEnumerable(Of Utilities.DBField) = From f In confSetBtnSchema.ViewFields Where f.TableName = acdSch.TableName
         For Each field As Utilities.DBField In acdFields
             If field.PermName = "GUID" Then
-                acd(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.ButtonACDGuid, False))
+                acd(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.AutomaticCallDistributionMemberGUID, False))
             Else
                 acd(field.PermName) = btn(field.PermName)
             End If
@@ -1056,7 +1056,7 @@ Public Class ConfiguredSetButton
             New Common.Actions.AutomaticCallDistributionMember,
             New AutomaticCallDistributionMember,
             New Schema.AutomaticCallDistributionMember,
-            Schema.View.ConfiguredSetButton.Fields.ButtonACDGuid.ToString,
+            Schema.View.ConfiguredSetButton.Fields.AutomaticCallDistributionMemberGUID.ToString,
             Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number,
             AddressOf InsertAcd,
             Schema.View.ConfiguredSetButton.Fields.AutomaticCallDistributionMemberGuid.ToString)

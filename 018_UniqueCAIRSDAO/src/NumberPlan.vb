@@ -324,7 +324,7 @@ Public Class NumberPlan
 
         Dim builder As New DAOHelper.DAOCommandBuilder(helper)
         Dim numberPlanSchema As New Schema.NumberPlanMain
-        builder.AddRawSQLText("SELECT " & numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.NumberPlanTypeID) & " FROM " & numberPlanSchema.TableName & " WHERE ")
+        builder.AddRawSQLText("SELECT " & numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.Number_Plan_Type) & " FROM " & numberPlanSchema.TableName & " WHERE ")
         builder.AddSQLExpression(numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.GUID), "=", numberPlanGUID, DbType.Guid)
         Dim command As DbCommand = builder.BuildDbCommand(True)
         Dim retVal As Object = helper.DB.ExecuteScalar(command)

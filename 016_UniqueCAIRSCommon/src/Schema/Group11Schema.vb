@@ -64,6 +64,10 @@ Namespace Schema
       m_DbFields.Add(New DBField(TableName, Fields.Hotline.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the button is a hotline."))
       m_DbFields.Add(New DBField(TableName, Fields.PrimaryLineDevice.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the button is the primary line of the device."))
       m_DbFields.Add(New DBField(TableName, Fields.Comment.ToString, False, GetType(String), p_maxLength:=255, p_fieldDescription:="A comment on the button."))
+      ' The button's option, device type and application key, which 018 ConfiguredSetButton gives new buttons (0, 0, "Single").
+      m_DbFields.Add(New DBField(TableName, Fields.ButtonOption.ToString, False, GetType(Byte), p_fieldDescription:="The button's option."))
+      m_DbFields.Add(New DBField(TableName, Fields.ButtonDeviceType.ToString, False, GetType(Byte), p_fieldDescription:="The button's device type."))
+      m_DbFields.Add(New DBField(TableName, Fields.ApplicationKey.ToString, False, GetType(String), p_maxLength:=50, p_fieldDescription:="The button's application key."))
       Return m_DbFields
     End Function
 
@@ -239,6 +243,9 @@ Namespace Schema
           Hotline
           PrimaryLineDevice
           Comment
+          ButtonOption
+          ButtonDeviceType
+          ApplicationKey
       End Enum
   End Class
 

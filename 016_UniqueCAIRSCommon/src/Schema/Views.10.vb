@@ -71,6 +71,11 @@ Partial Public Class View
             UnicodeDisplay
             DirectoryLineDN
             Publishing
+            ' SetButton's option, device type and application key and the ACD member's list-only flag, named by 018 ConfiguredSetButton.
+            ButtonOption
+            ButtonDeviceType
+            ApplicationKey
+            IsListOnly
         End Enum
 
         Private Function GetFields() As Utilities.DBFieldCollection
