@@ -1041,7 +1041,7 @@ Public Class ConfiguredSetButton
             End If
         Next
         ' Membership rows added here are always stored with IsListOnly False.
-        acd(acdSch.Fn(Schema.AutomaticCallDistributionMember.Fields.NumberPlanListingGuid, False)) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineGuid, False))
+        acd(acdSch.Fn(Schema.AutomaticCallDistributionMember.Fields.DirLineGUID, False)) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLineGuid, False))
         acd(acdSch.Fn(Schema.AutomaticCallDistributionMember.Fields.IsListOnly, False)) = False
     End Sub
 

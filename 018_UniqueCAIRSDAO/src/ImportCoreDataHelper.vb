@@ -154,7 +154,7 @@ Public Class ImportCoreDataHelper
   Public Shared Sub UpdateGUIDOrKeyFieldsGeneric(p_modelState As ModelState,
                                                   p_DAOBaseObject As DAOBase,
                                                   p_helperResults As ImportCoreData.Results,
-                                                  p_helperList As Type())
+                                                  ParamArray p_helperList As Type())
 
     For Each helperType As Type In p_helperList
       UpdateGUIDOrKeyFields(p_modelState, p_helperResults, helperType, p_DAOBaseObject)

@@ -55,7 +55,7 @@ Public Class SetTypeButton
     End Sub
 
     Protected Overrides Sub DoSelect(p_modelState As ModelState)
-        Dim v_orderBy As String = " ORDER BY " & Schema.SetTypeButton.Fields.ButtonSortOrder.ToString()
+        Dim v_orderBy As String = " ORDER BY " & Schema.SetTypeButton.Fields.Physical_Button_Number.ToString()
         ' Hashtable.Add throws if the model state already holds a "DataSet" entry.
         p_modelState.HashTable.Add("DataSet", New DataSet())
         MyBase.DoSelectWithoutDisplay(p_modelState, "SetTypeButton", Schema.SetTypeButton.Fields.SetTypeGUID.ToString(), True, v_orderBy, 0, "*", Nothing, False)
@@ -126,7 +126,7 @@ Public Class SetTypeButton
 
                     'Find the set type at the same button number as the bottom most button on the set
                     myCmdFix.FindSetTypeVirtualButtonList.SetTypeGUID = v_setTypeGUID
-                    ' The ButtonType parameter is never assigned, so it keeps ButtonType.None
+                    ' The ButtonType parameter is never assigned, so it keeps ButtonType.Standard
                     ' from construction.
                     myCmdFix.FindSetTypeVirtualButtonList.SwitchType = v_switchType
                     myCmdFix.FindSetTypeVirtualButtonList.VirtualButtonNumber = v_setButtonVirtualNumber
@@ -179,7 +179,7 @@ Public Class SetTypeButton
         Dim v_daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim v_cmdBuilder As New DAOHelper.DAOCommandBuilder(v_daoHelper)
         ' Lists mismatched set buttons: those whose ButtonNumber and VirtualNumber equal no
-        ' SetTypeVirtualButton ButtonNumber and ButtonSortOrder for the set's set type and
+        ' SetTypeVirtualButton ButtonNumber and Group_Number for the set's set type and
         ' switch type. A set with no switch is matched with switch type 0, and sets with no
         ' set type are left out. Placeholder {0} is the GUID column of each table.
         v_cmdBuilder.AddRawSQLText( _
@@ -203,7 +203,7 @@ Public Class SetTypeButton
                 , v_schSetMain.TableName _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False) _
                 , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False) _
-                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False) _
+                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Group_Number, False) _
                 , v_schSetTypeBySwitchType.TableName _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SetTypeGUID, False) _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SwitchGUID, False) _
@@ -211,7 +211,7 @@ Public Class SetTypeButton
                 , v_schSwitch.TableName _
                 , v_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False) _
                 , v_schSetTypeVirtualButton.TableName _
-                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeGUID, False) _
+                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID, False) _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.SetTypeGUID, False)
              ))
 
@@ -251,7 +251,7 @@ Public Class SetTypeButton
                           ")" _
                 , "GUID" _
                 , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False) _
-                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False) _
+                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Group_Number, False) _
                 , v_schSetTypeBySwitchType.TableName _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SetTypeGUID, False) _
                 , v_schSetMain.Fn(Schema.SetMain.Fields.SwitchGUID, False) _
@@ -259,7 +259,7 @@ Public Class SetTypeButton
                 , v_schSetMain.TableName _
                 , v_schSwitch.TableName _
                 , v_schSetTypeVirtualButton.TableName _
-                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeGUID, False) _
+                , v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.SetTypeBySwitchTypeGUID, False) _
                 , v_schSetButton.TableName _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False) _
                 , v_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False) _
@@ -281,10 +281,10 @@ Public Class SetTypeButton
                                 Select r).GroupBy(Function(v_r) v_r.Item("SetMainGUID"))
 
         ' Here "GUID" is the set's GUID from the template query. Rows are grouped per set and
-        ' ordered by ButtonSortOrder, then ButtonNumber.
+        ' ordered by Group_Number, then ButtonNumber.
         Dim ienDestinationButtons = (From r As DataRow In v_dsListButtons.Tables(0).Select()
                                      Order By r.Item("GUID"),
-                                         r.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False)),
+                                         r.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Group_Number, False)),
                                          r.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False))
                                      Select r).GroupBy(Function(v_r) v_r.Item("GUID"))
 
@@ -300,7 +300,7 @@ Public Class SetTypeButton
             For i As Integer = 0 To v_grActualButtons.Count() - 1
                 ' Pairing is by position within each set. The i-th mismatched button (ordered
                 ' by VirtualNumber, then ButtonNumber) takes the i-th template row (ordered by
-                ' ButtonSortOrder, then ButtonNumber). The template list holds every virtual
+                ' Group_Number, then ButtonNumber). The template list holds every virtual
                 ' button of the set type, not only the unmatched ones. For example, mismatched
                 ' virtual numbers 1,2 against sort orders 1,2,3 update both buttons.
                 ' Mismatched 2,3 against 1,2,3 stop at the first pair and update none.
@@ -319,10 +319,10 @@ Public Class SetTypeButton
                 Dim v_virtualNubmer As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False)))
                 Dim v_setButtonSetTypeGUID As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.SetTypeGUID, False)))
                 Dim v_rwButtonList As DataRow = v_setButton.First().Skip(i).Take(1).First()
-                ' If the paired template's ButtonSortOrder differs from the button's
+                ' If the paired template's Group_Number differs from the button's
                 ' VirtualNumber, work on this set ends and the set's remaining buttons keep
                 ' their numbers.
-                If CInt(v_rwButtonList.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.ButtonSortOrder, False))) <> v_virtualNubmer Then
+                If CInt(v_rwButtonList.Item(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Group_Number, False))) <> v_virtualNubmer Then
                     Exit For
                 End If
                 Dim v_rw As DataRow = v_ds.Tables(v_schSetButton.TableName).NewRow()
@@ -594,7 +594,7 @@ Public Class SetTypeButton
                 v_builder.AddRawSQLText(" WHERE ")
                 v_builder.AddSQLExpression(m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SetTypeGUID, False), "=", Guid.Empty, DbType.Guid)
                 v_builder.AddRawSQLText(" AND (")
-                v_builder.AddSQLExpression(m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False), "=", SwitchType.None, DbType.Byte)
+                v_builder.AddSQLExpression(m_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False), "=", SwitchType.Unknown, DbType.Byte)
                 v_builder.AddRawSQLText(" )")
                 m_dbCmd = v_builder.BuildDbCommand(True)
             End Sub
@@ -669,17 +669,17 @@ Public Class SetTypeButton
                 Dim v_builder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(m_daoHelper)
                 ' Parameters are numbered 0 to 3 in the order they are added here. Only the
                 ' first three have properties, so the ButtonType filter stays at
-                ' ButtonType.None.
+                ' ButtonType.Standard.
                 v_builder.AddRawSQLText("SELECT " & m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.VirtualButtonNumber))
                 v_builder.AddRawSQLText(" FROM " & "SetTypeVirtualButtonList")
                 v_builder.AddRawSQLText(" WHERE ")
                 v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.SetTypeGUID), "=", Guid.Empty, DbType.Guid)
                 v_builder.AddRawSQLText(" AND (")
-                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.SwitchType), "=", SwitchType.None, DbType.Byte)
+                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.SwitchType), "=", SwitchType.Unknown, DbType.Byte)
                 v_builder.AddRawSQLText(") AND (")
                 v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.VirtualButtonNumber), "=", 0, DbType.Int16)
                 v_builder.AddRawSQLText(") AND (")
-                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.ButtonType), "=", ButtonType.None, DbType.Byte)
+                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.ButtonType), "=", ButtonType.Standard, DbType.Byte)
                 v_builder.AddRawSQLText(" )")
                 m_dbCmd = v_builder.BuildDbCommand(True)
             End Sub
@@ -824,9 +824,9 @@ Public Class SetTypeButton
                 v_builder.AddRawSQLText(" WHERE ")
                 v_builder.AddSQLExpression(m_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False), "=", Guid.Empty, DbType.Guid)
                 v_builder.AddRawSQLText(" AND (")
-                ' Only buttons whose VirtualNumber equals ButtonType.None are listed, and no
+                ' Only buttons whose VirtualNumber equals ButtonType.Standard are listed, and no
                 ' property changes this value.
-                v_builder.AddSQLExpression(m_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False), "=", ButtonType.None, DbType.Byte)
+                v_builder.AddSQLExpression(m_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False), "=", ButtonType.Standard, DbType.Byte)
                 v_builder.AddRawSQLText(" )")
                 ' The descending order is what lets the caller take the last row as the lowest
                 ' button number.

@@ -100,10 +100,10 @@ Public Class SetTypeManagement
            Dim build As New DAOHelper.DAOCommandBuilder(tmpDAOHelper)
 
            build.AddRawSQLText("SELECT " & EM.Fn(Common.Schema.ExpansionModule.Fields.GUID) & " AS ValueKEY, ")
-           build.AddRawSQLText(EM.Fn(Common.Schema.ExpansionModule.Fields.DisplayKey) & " AS DataVALUE")
+           build.AddRawSQLText(EM.Fn(Common.Schema.ExpansionModule.Fields.Expansion_Module) & " AS DataVALUE")
            build.AddRawSQLText(" FROM " & EM.TableName)
            build.AddRawSQLText(" WHERE ")
-           build.AddSQLExpression(EM.Fn(Common.Schema.ExpansionModule.Fields.IsActive), "=", p_intSwitchType, DbType.Int32)
+           build.AddSQLExpression(EM.Fn(Common.Schema.ExpansionModule.Fields.Switch_Type), "=", p_intSwitchType, DbType.Int32)
 
            cmd = build.BuildDbCommand()
 		p_modelState.HashTable("DataTable") = tmpDAOHelper.DB.ExecuteDataSet(cmd).Tables(0)
@@ -415,11 +415,11 @@ Public Class SetTypeManagement
            tmpDST.Merge(CType(modelState6.HashTable("DataSet"), DataSet))
 
            ' The merged dropdown table is cleared and rebuilt from buttons whose ButtonType is 0,
-           ' 1 or 7, pairing each key with its SortOrder. A DBNull ButtonType makes CByte throw.
+           ' 1 or 7, pairing each key with its Physical_Button_Number. A DBNull ButtonType makes CByte throw.
            tmpDST.Tables("DropDown_SetTypeButtonGUID").Clear()
            For Each dr As DataRow In tmpDST.Tables("SetTypeButton").Rows
                If CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 0 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 1 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 7 Then
-                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeButton.Fields.SortOrder.ToString)})
+                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeButton.Fields.Physical_Button_Number.ToString)})
                End If
            Next
            ' Marks the rebuilt dropdown rows Unchanged so a later GetChanges does not treat them
@@ -499,12 +499,12 @@ Public Class SetTypeManagement
            tmpDST.Tables("DropDown_SetTypeButtonGUID").Clear()
            For Each dr As DataRow In tmpDST.Tables("SetTypeButton").Rows
                If CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 0 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 1 OrElse CByte(dr(Common.Schema.SetTypeButton.Fields.Button_Type.ToString)) = 7 Then
-                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeButton.Fields.SortOrder.ToString)})
+                   tmpDST.Tables("DropDown_SetTypeButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeButton.Fields.Physical_Button_Number.ToString)})
                End If
            Next
            tmpDST.Tables("DropDown_VirtualButtonGUID").Clear()
            For Each dr As DataRow In tmpDST.Tables("SetTypeVirtualButton").Rows
-               tmpDST.Tables("DropDown_VirtualButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeVirtualButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeVirtualButton.Fields.SortOrder.ToString)})
+               tmpDST.Tables("DropDown_VirtualButtonGUID").Rows.Add(New Object() {dr(Common.Schema.SetTypeVirtualButton.Fields.GUID.ToString), dr(Common.Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString)})
            Next
 
            tmpDST.Tables("DropDown_SetTypeButtonGUID").AcceptChanges()

@@ -311,8 +311,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, False, GetType(Integer)))
             ' A new member is not primary unless set.
             m_DbFields.Add(New DBField(TableName, Fields.Is_Primary.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.GetFalse))
-            ' The member's number and whether it is only listed in the group (018 ConfiguredSetButton's ACD member insert writes both).
-            m_DbFields.Add(New DBField(TableName, DirectoryLine.Fields.NumberPlanListingGUID.ToString, False, GetType(Guid), p_fieldDescription:="The number (number plan listing) of the member's line."))
+            ' Whether the member is only listed in the group (018 ConfiguredSetButton's ACD member insert writes it).
             m_DbFields.Add(New DBField(TableName, Fields.IsListOnly.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the member is only listed in the group."))
             Return m_DbFields
         End Function

@@ -646,7 +646,7 @@ Partial Public Class DirectoryLineProperties
 
                 Case Fields.CORNameGUID.ToString
 
-                    sClassOfServiceTableName = "ClassOfRestrictionName"
+                    sClassOfServiceTableName = ClassOfRestrictionName.TblName
                     sClassOfServiceFieldName = ClassOfRestrictionName.Fields.Class_Of_Restriction_Name.ToString
 
 
