@@ -260,7 +260,7 @@ Public Class ConfiguredSetButton
 
         For Each row As DataRow In buttons.Rows
             If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.None Then
-                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.ButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
         Next
 
@@ -281,7 +281,7 @@ Public Class ConfiguredSetButton
 
         For Each row As DataRow In buttons.Rows
             If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Then
-                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.ButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
         Next
 
@@ -293,7 +293,7 @@ Public Class ConfiguredSetButton
         ' Nothing when the set has no Number buttons.
         Dim featCategory As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         featCategory.AddGroupToSearch(resultGroup)
-        featCategory.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.FeatureCategoryType.ToString, "=", featureCategory, DbType.Int32, "", Utilities.Search.SimpleSqlFunctionType.None))
+        featCategory.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.Category.ToString, "=", featureCategory, DbType.Int32, "", Utilities.Search.SimpleSqlFunctionType.None))
         Return featCategory
 
     End Function

@@ -105,7 +105,7 @@ Public Class ConfiguredSetsManagement
 		subGroup = New Group(SearchOperator.OR)
         For Each row As DataRow In setRecord.Tables(buttonSchema.ViewName).Rows
             If row(buttonSchema.FnDirectoryLine(Common.Schema.DirectoryLine.Fields.GUID, False)) Is DBNull.Value Then
-                subGroup.AddItemToSearch(New Unique.Utilities.Search.Item(CType(SetButtonFeaturesDetailed.Fields.SetButton_GUID, SetButtonFeaturesDetailed.Fields).ToString, "=", row(buttonSchema.FnSetButton(Common.Schema.SetButton.Fields.GUID, False)), Data.DbType.Guid, "", SimpleSqlFunctionType.None))
+                subGroup.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(buttonSchema.FnSetButton(Common.Schema.SetButton.Fields.GUID, False)), Data.DbType.Guid, "", SimpleSqlFunctionType.None))
             End If
         Next
         mainGroup = New Unique.Utilities.Search.Group(SearchOperator.AND)
@@ -113,7 +113,7 @@ Public Class ConfiguredSetsManagement
         mainGroup.AddGroupToSearch(subGroup)
 
         'FeatureCode column of the SetButton/DN record passed to this function in the setRecord  dataset will determine what is selected from the table.
-        mainGroup.AddItemToSearch(New Unique.Utilities.Search.Item(CType(SetButtonFeaturesDetailed.Fields.FeatureCode, SetButtonFeaturesDetailed.Fields).ToString, "=", CType(DTO.Table.SwitchFeatureCode.FeatureCategory.SetButton_Feature, DTO.Table.SwitchFeatureCode.FeatureCategory), Data.DbType.Int32, "", SimpleSqlFunctionType.None))
+        mainGroup.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.Category.ToString, "=", CType(DTO.Table.SwitchFeatureCode.FeatureCategory.SetButton_Feature, DTO.Table.SwitchFeatureCode.FeatureCategory), Data.DbType.Int32, "", SimpleSqlFunctionType.None))
 
 
         Return mainGroup
@@ -145,7 +145,7 @@ Public Class ConfiguredSetsManagement
         Dim subGroup As New Group(SearchOperator.OR)
 
         For Each row As DataRow In rowArray
-            subGroup.AddItemToSearch(New Unique.Utilities.Search.Item(CType(SetButtonFeaturesDetailed.Fields.SetButton_GUID, SetButtonFeaturesDetailed.Fields).ToString, "=", row(CType(Common.Schema.SetButton.Fields.GUID, Common.Schema.SetButton.Fields).ToString), Data.DbType.Guid, "", SimpleSqlFunctionType.None))
+            subGroup.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(CType(Common.Schema.SetButton.Fields.GUID, Common.Schema.SetButton.Fields).ToString), Data.DbType.Guid, "", SimpleSqlFunctionType.None))
         Next
 
         Dim mainGroup As New Group(SearchOperator.AND)
@@ -153,7 +153,7 @@ Public Class ConfiguredSetsManagement
         mainGroup.AddGroupToSearch(subGroup)
 
         'FeatureCode column of the SetButton/DN record passed to this function in the setRecord  dataset will determine what is selected from the table.
-        mainGroup.AddItemToSearch(New Unique.Utilities.Search.Item(CType(SetButtonFeaturesDetailed.Fields.FeatureCode, SetButtonFeaturesDetailed.Fields).ToString, "=", featureCategory, Data.DbType.Int32, "", SimpleSqlFunctionType.None))
+        mainGroup.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.Category.ToString, "=", featureCategory, Data.DbType.Int32, "", SimpleSqlFunctionType.None))
 
         Return mainGroup
     End Function

@@ -76,10 +76,10 @@ Public Class MultilineHuntGroupManagment
 
             ' Original values are read because the rows may already be marked Deleted, and
             ' ADO.NET will not return current values from a deleted row.
-            Dim position As Integer = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.Position.ToString, DataRowVersion.Original), Integer)
-            Dim huntGroupGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.ID.ToString, DataRowVersion.Original))
-            Dim currentMemberGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.MemberGUID.ToString, DataRowVersion.Original))
-            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString, DataRowVersion.Original))
+            Dim position As Integer = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.Position.ToString, DataRowVersion.Original), Integer)
+            Dim huntGroupGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.GUID.ToString, DataRowVersion.Original))
+            Dim currentMemberGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.Member.ToString, DataRowVersion.Original))
+            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString, DataRowVersion.Original))
 
             Dim isPrimaryMember As Boolean = False
 
@@ -89,7 +89,7 @@ Public Class MultilineHuntGroupManagment
 
             ' The group key is taken from the member row, and the dependency check below runs
             ' against that group.
-            Dim huntMemberGUID As Guid = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString, DataRowVersion.Original), Guid)
+            Dim huntMemberGUID As Guid = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString, DataRowVersion.Original), Guid)
             If isPrimaryMember Then
                 'If the current member is the primary member, don't let the delete
                 'occur unless there are no other members.
@@ -247,9 +247,9 @@ Public Class MultilineHuntGroupManagment
             setMgmt.ProcessRequest(setModState, m_UserPrivs)
 
             ' Current values are read here, unlike the delete, because the rows are new.
-            Dim position As Integer = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.Position.ToString), Integer)
-            Dim currentMemberGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.MemberGUID.ToString))
-            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString))
+            Dim position As Integer = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.Position.ToString), Integer)
+            Dim currentMemberGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.Member.ToString))
+            Dim primaryID = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString))
             Dim isPrimaryMember As Boolean = False
             If (currentMemberGuid = primaryID) Then isPrimaryMember = True
 
@@ -369,7 +369,7 @@ Public Class MultilineHuntGroupManagment
         Dim huntGrpModState As New ModelState("HuntGroup.SELECT")
         ' There must be at least one member row after the number lookup; otherwise Rows(0)
         ' throws.
-        Dim huntGroupGuid As Guid = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString), Guid)
+        Dim huntGroupGuid As Guid = CType(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString), Guid)
         huntGrpModState.HashTable.Add("GUID", huntGroupGuid)
         huntGroupDao.ProcessRequest(huntGrpModState, m_UserPrivs)
         Dim ds2 As DataSet = CType(huntGrpModState.HashTable("DataSet"), DataSet)
@@ -410,8 +410,8 @@ Public Class MultilineHuntGroupManagment
             ' The group row is updated only when member rows exist and the edited member is
             ' the pilot. The member update below runs either way.
             If ds.Tables("SwitchHuntGroupMember").Rows.Count > 0 Then
-                Dim memberHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(SwitchHuntGroupMember.Fields.MemberGUID.ToString))
-                Dim originalHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.PrimaryHuntGroupMemberGUID.ToString))
+                Dim memberHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroupMember").Rows(0)(Schema.SwitchHuntGroupMember.Fields.Member.ToString))
+                Dim originalHuntGroupGuid = GuidHelper.ObjectToGuid(ds.Tables("SwitchHuntGroup").Rows(0)(Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString))
 
                 Dim rootHGUpdate As Boolean = False
                 If (memberHuntGroupGuid = originalHuntGroupGuid) Then
@@ -491,9 +491,9 @@ Public Class MultilineHuntGroupManagment
         Dim helper As New DAOHelper
         Dim builder As New DAOHelper.DAOCommandBuilder(helper)
 
-        builder.AddRawSQLText("SELECT MAX(" & SwitchHuntGroupMember.Fields.Position.ToString & ") FROM SwitchHuntGroupMember")
-        builder.AddRawSQLText(" WHERE " & SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString & " = ")
-        builder.AddSQLParameter(SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString, p_modelState.HashTable("SwitchHuntGroupGUID"), DbType.Guid)
+        builder.AddRawSQLText("SELECT MAX(" & Schema.SwitchHuntGroupMember.Fields.Position.ToString & ") FROM SwitchHuntGroupMember")
+        builder.AddRawSQLText(" WHERE " & Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString & " = ")
+        builder.AddSQLParameter(Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString, p_modelState.HashTable("SwitchHuntGroupGUID"), DbType.Guid)
 
         Dim cmd As DbCommand = builder.BuildDbCommand(True)
 
@@ -549,8 +549,8 @@ Public Class MultilineHuntGroupManagment
             Dim rootGroup As New Unique.Utilities.Search.Group(SearchOperator.And)
             ' Only strictly higher positions count. For example, position 2 in a group holding
             ' 0 through 4 finds 3 and 4 and returns True; the highest position returns False.
-            rootGroup.Items.Add(New Unique.Utilities.Search.Item(SwitchHuntGroupMember.Fields.Position.ToString, ">", position, DbType.Int32))
-            rootGroup.Items.Add(New Unique.Utilities.Search.Item(SwitchHuntGroupMember.Fields.HuntGroupGUID.ToString, "=", huntGroupGuid, DbType.Guid))
+            rootGroup.Items.Add(New Unique.Utilities.Search.Item(Schema.SwitchHuntGroupMember.Fields.Position.ToString, ">", position, DbType.Int32))
+            rootGroup.Items.Add(New Unique.Utilities.Search.Item(Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString, "=", huntGroupGuid, DbType.Guid))
             ds = MyBase.DoList_WithSearch(modState, rootGroup)
             ' A missing result counts as no dependents.
             If Not ds Is Nothing Then
@@ -587,8 +587,8 @@ Public Class MultilineHuntGroupManagment
         Dim b As New DAOHelper.DAOCommandBuilder(helper)
         Dim hg As New Unique.CAIRS.Common.Schema.SwitchHuntGroup
 
-        b.AddRawSQLText("SELECT " & hg.Fn(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.HuntType, False) & " FROM " & hg.TableName & " WHERE ")
-        b.AddSQLExpression(hg.Fn(Schema.SwitchHuntGroup.Fields.ID, False), "=", huntGroupGuid, DbType.Guid)
+        b.AddRawSQLText("SELECT " & hg.Fn(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Type, False) & " FROM " & hg.TableName & " WHERE ")
+        b.AddSQLExpression(hg.Fn(Schema.SwitchHuntGroup.Fields.GUID, False), "=", huntGroupGuid, DbType.Guid)
 
         ' ExecuteScalar gives Nothing when no group has this ID and DBNull when the type is
         ' empty. Either one is stored as is.

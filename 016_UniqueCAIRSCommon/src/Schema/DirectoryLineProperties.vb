@@ -701,11 +701,11 @@ Partial Public Class DirectoryLineProperties
                 ' Both LCC columns read the same table and display field. The column name only
                 ' matters again when choosing the COS/COR filter below.
                 Case Fields.LineClassCodeGUID.ToString
-                    sLCCTableName = "SwitchLineClassCode"
+                    sLCCTableName = SwitchLineClassCode.TblName
                     sLCCLCCFieldName = SwitchLineClassCode.Fields.Line_Class_Code.ToString
 
                 Case Fields.DataLineClassCodeGUID.ToString
-                    sLCCTableName = "SwitchLineClassCode"
+                    sLCCTableName = SwitchLineClassCode.TblName
                     sLCCLCCFieldName = SwitchLineClassCode.Fields.Line_Class_Code.ToString
 
                 Case Else

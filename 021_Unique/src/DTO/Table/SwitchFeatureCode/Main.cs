@@ -37,5 +37,7 @@ namespace Unique.DTO.Table.SwitchFeatureCode
 		TDC							= 16,
 		// Named by 001 FrmSwitchFKM.Features (a new feature key map feature, not tied to the switch's category); the next free value.
 		Either						= 17,
+		// Named by 018 ConfiguredSetsManagement (the features of a set's buttons without a number); the next free value.
+		SetButton_Feature			= 18,
 	}
 }
