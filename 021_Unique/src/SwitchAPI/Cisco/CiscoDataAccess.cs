@@ -49,7 +49,7 @@ namespace Unique.SwitchAPI.Cisco
         }
 
         /// <summary>The report of an AXL call: the switch at the connection's address can't be reached.</summary>
-        internal static Exception SwitchNotReachable(ConnectionDTO connection)
+        public static Exception SwitchNotReachable(ConnectionDTO connection)
         {
             string address = string.IsNullOrWhiteSpace(connection.ClientIPorHostName) ? connection.IPAddress : connection.ClientIPorHostName;
             return new UniqueException("The switch's AXL service (" + address + ") can't be reached.");
