@@ -169,7 +169,7 @@ Public Class AS5300Phone
             Dim assignmentGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("AssignmentGUID"))
             ' The new assignment is pointed at this set before it is handed, with the old
             ' assignment GUID, to DoAssignmentSwapAndDelete.
-            Dim assignment As Schema.Assignment = CairsSqlServerDB.Record(Of Assignment).FirstOrDefault(String.Format("WHERE {0} = @0", "GUID"), assignmentGuid)
+            Dim assignment As [Lib].Model.Display.Assignment = CairsSqlServerDB.Record(Of [Lib].Model.Display.Assignment).FirstOrDefault(String.Format("WHERE {0} = @0", "GUID"), assignmentGuid)
             assignment.AS5300SetGUID = dtoDetail.GUID
             BuildActions.DoAssignmentSwapAndDelete(assignment, oldAssignmentGuid)
         End If
@@ -311,22 +311,22 @@ Public Class AS5300Phone
                     ({29} IS NOT NULL) AND ({30} IS NULL) AND
                     ({31} IS NULL)) AS {32} ON {33} = {34}
         WHERE {35} = '{36}'", _
-                fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.UniqueId, True),
-                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.QcdnSwitch, True),
-                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.AccessType, True),
-                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.PortNumber, True),
+                fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.GUID, True),
+                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.SwitchGUID, True),
+                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.Type, True),
+                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.AS5300_Port, True),
                       fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.GUID, True),
                       fs.CrossConnect.Fn(Schema.CrossConnect.Fields.BlockCableCo, True),
                       fs.ActiveAccounts_SubscriberGuid,
                       fs.As5300Phone.TableName,
                       fs.Assignment.TableName,
-                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.UniqueId, True),
+                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.GUID, True),
                       fs.Assignment.Fn(Schema.Assignment.Fields.AS5300SetGUID, True),
                       fs.CrossConnect.TableName,
                       fs.Assignment.Fn(Schema.Assignment.Fields.GUID, True),
                       fs.CrossConnect.Fn(Schema.CrossConnect.Fields.AssignmentGuid, True),
                       fs.BilledAss.Fn(Schema.BilledAssignment.Fields.Number_Or_Name, True),
-                      fs.BillingAccount.Fn(Schema.BillingAccount.Fields.BillingAcctId, True),
+                      fs.BillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True),
                       fs.AccountGuid,
                       fs.BilledAssAccnt.Fn(Schema.BilledAssignmentAccounts.Fields.BilledAssignAcctId, True),
                       fs.BilledAssAccnt.Fn(Schema.BilledAssignmentAccounts.Fields.BilledAssignAcctId, False),
@@ -336,7 +336,7 @@ Public Class AS5300Phone
                       fs.BilledAssAccnt.Fn(Schema.BilledAssignmentAccounts.Fields.BillingAcctGuid, True),
                       fs.BillingAccount.TableName,
                       fs.BilledAssAccnt.Fn(Schema.BilledAssignmentAccounts.Fields.DtcBilledAccountState, True),
-                      fs.BillingAccount.Fn(Schema.BillingAccount.Fields.BillingAcctId, True),
+                      fs.BillingAccount.Fn(Schema.BillingAccount.Fields.GUID, True),
                       fs.BilledAss.Fn(Schema.BilledAssignment.Fields.ProductCatalogId, True),
                       Convert.ToInt32(CByte(12)), 'checks against this value
                       fs.BilledAss.Fn(Schema.BilledAssignment.Fields.ProductCatalogId, True),
@@ -346,7 +346,7 @@ Public Class AS5300Phone
                       fs.ActiveAccounts,
                       fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.GUID, True),
                       fs.ActiveAccountsItem_Number_or_Name,
-                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.UniqueId, True),
+                      fs.As5300Phone.Fn(Schema.AS5300Phone.Fields.GUID, True),
                       Convert.ToString(p_modelState.HashTable("GUID")).Replace("'", "''")))
 
 

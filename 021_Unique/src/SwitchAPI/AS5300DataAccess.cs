@@ -12,7 +12,7 @@ namespace Unique.SwitchAPI.AS5300
     /// the AS5300 SOAP proxies, which are not part of this build; the lists are therefore taken
     /// from the AS5300 sets CAIRS already holds for the switch.
     /// </summary>
-    public static class AS5300DataAccess
+    public static partial class AS5300DataAccess
     {
         private const string SwitchGuidKey = "SwitchGUID";
 
