@@ -78,7 +78,7 @@ Public Class SwitchSyncRequest
             PendingChangesUpdater.SyncScheduleDelete(p_modelState, m_UserPrivs.CoreUser, Nothing, Nothing, True)
 
 
-            Dim runSettings = Model.PendingRunSettings.GetFromModelState(p_modelState)
+            Dim runSettings = Framework.Logging.Model.PendingRunSettings.GetFromModelState(p_modelState)
             ' The RunFromLORVEBEX flag is written whether or not a sync starts here.
             p_modelState.HashTable("CESMonitor.RunFromLORVEBEX") = runSettings.ShouldSyncNow
 
@@ -116,7 +116,7 @@ Public Class SwitchSyncRequest
             'Need to set our pending change record for user-initiated action.
             SyncCancelSpecificRecord(p_modelState)
 
-            Model.PendingChangesModel.SaveFromModelState(p_modelState, m_UserPrivs.CoreUser)
+            Framework.Logging.Model.PendingChangesModel.SaveFromModelState(p_modelState, m_UserPrivs.CoreUser)
 
             ' DirectCast throws InvalidCastException if "SwitchSyncRequest" holds anything
             ' other than this wrapper type.
@@ -178,7 +178,7 @@ Public Class SwitchSyncRequest
             Case "BulkImportProject"
                 ' For bulk import projects, the GUID is matched against the defaults table's
                 ' BulkImportProjectGUID field, not its primary key.
-                Dim importProjectDefault = DAODataCommand.CommonQuery(Of DTO.Table.BulkImportProjectStandardSetDefault.DTOBasic).Single(syncImpactedGuid, DTO.Table.BulkImportProjectStandardSetDefault.DTOBasic.Fields.BulkImportProjectGUID)
+                Dim importProjectDefault = DAODataCommand.CommonQuery(Of DTO.Table.BulkImportProjectStandardSetDefault.DTOBasic).Single(syncImpactedGuid, DTO.Table.BulkImportProjectStandardSetDefault.SchemaDef.FdBulkImportProjectGUID)
                 dtoRequest.SwitchGUID = importProjectDefault.SwitchGUID
             Case Else
                 ' Unknown table names throw instead of leaving SwitchGUID unchanged.

@@ -10,7 +10,7 @@ namespace Unique.Framework.Logging.Data
     /// "SwitchSyncRequest" (where 001 StandardSyncHelper also puts a new one), as the wrapper that
     /// tracks its changes.
     /// </summary>
-    public class PendingChangesUpdater
+    public partial class PendingChangesUpdater
     {
         public const string RequestKey = "SwitchSyncRequest";
 
