@@ -20,7 +20,7 @@ Public Class PassthroughDevice : Inherits DAOBase
         Dim result As New DAOBaseHelper(m_actionClass, "Passthrough Device")
         result.SourceSchema = New Schema.PassthroughDevice
         Dim listView As Schema.View.PassthroughDeviceList = New Schema.View.PassthroughDeviceList
-        result.PrimarySortField = listView.Fn(listView.Fields.DeviceName)
+        result.PrimarySortField = listView.Fn(listView.Fields.Device_Name)
         result.Displays.InsertUpdate = "PassthroughDevice.InsertUpdate"
         result.Displays.ListClass = New Display.Keys.PassthroughDevice.DisplayList
         Return result
