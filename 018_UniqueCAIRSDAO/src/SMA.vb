@@ -37,7 +37,7 @@ Public Class SMA
         Dim searchGrp As New Group(SearchOperator.[OR])
         Dim searchItem As Item
 
-        For Each profPriv As Model.ProfilePrivileges In m_UserPrivs.ProfileList
+        For Each profPriv As Framework.Security.Model.ProfilePrivileges In m_UserPrivs.ProfileList
             searchItem = New Item(Schema.ProfileSwitchAssociation.Fields.ProfileGUID.ToString, "=", profPriv.ProfileGUID, DbType.Guid)
             searchGrp.AddItemToSearch(searchItem)
         Next
@@ -80,8 +80,8 @@ Public Class SMA
         Dim qb As New DAOHelper.DAOCommandBuilder(doHelper)
 
         qb.AddRawSQLText("SELECT " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.IP_Port))
-        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Login))
-        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Password))
+        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.User_Name))
+        qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Access_Code))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Switch_Computer_Name))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Protocol))
         qb.AddRawSQLText(", " & swCon.TableName & "." & swCon.Fn(Schema.SwitchConnection.Fields.Baud_Rate))

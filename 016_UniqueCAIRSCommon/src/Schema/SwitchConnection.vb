@@ -47,6 +47,16 @@ Namespace Schema
             Folder_Path_from_CES
             ' Named by the client's switch connection details (a new connection starts with False).
             RequirePasswordRotation
+            ' The SMA server's settings of the connection (018 SMA reads them for the SMA service).
+            ServerName
+            Protocol
+            LocalPort
+            ConTimeOut
+            LineDirection
+            LineModemType
+            LineVisProtocol
+            ConDataSrc
+            VisLocation
         End Enum
 
         Public ReadOnly Property TableName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
@@ -108,6 +118,15 @@ Namespace Schema
                 Dim FolderPathFromCES As New DBField(TableName, Fields.Folder_Path_from_CES.ToString, False, GetType(String), 0, p_fieldDescription:="When transferring config files from CES to the switch, this is the root folder where the files need to be transferred.")
                 .Add(FolderPathFromCES)
                 .Add(New DBField(TableName, Fields.RequirePasswordRotation.ToString, False, GetType(Boolean), Nothing, DbFieldDefault.ValueNotSet, Nothing, p_fieldDescription:="Marks the connection's access code as one that must be rotated."))
+                .Add(New DBField(TableName, Fields.ServerName.ToString, False, GetType(String), 128, p_fieldDescription:="The SMA server (computer name) that serves the connection."))
+                .Add(New DBField(TableName, Fields.Protocol.ToString, False, GetType(String), 50, p_fieldDescription:="The SMA line protocol of the connection."))
+                .Add(New DBField(TableName, Fields.LocalPort.ToString, False, GetType(String), 50, p_fieldDescription:="The SMA server's local port of the connection."))
+                .Add(New DBField(TableName, Fields.ConTimeOut.ToString, False, GetType(Integer), p_fieldDescription:="The SMA connection time-out."))
+                .Add(New DBField(TableName, Fields.LineDirection.ToString, False, GetType(String), 50, p_fieldDescription:="The SMA line direction."))
+                .Add(New DBField(TableName, Fields.LineModemType.ToString, False, GetType(String), 50, p_fieldDescription:="The SMA line's modem type."))
+                .Add(New DBField(TableName, Fields.LineVisProtocol.ToString, False, GetType(String), 50, p_fieldDescription:="The SMA line's visual protocol."))
+                .Add(New DBField(TableName, Fields.ConDataSrc.ToString, False, GetType(String), 255, p_fieldDescription:="The SMA connection's data source."))
+                .Add(New DBField(TableName, Fields.VisLocation.ToString, False, GetType(String), 255, p_fieldDescription:="The SMA connection's visual location."))
             End With
             Return m_DbFields
         End Function
