@@ -311,6 +311,8 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Position.ToString, False, GetType(Integer)))
             ' A new member is not primary unless set.
             m_DbFields.Add(New DBField(TableName, Fields.Is_Primary.ToString, True, GetType(Boolean), p_fieldDefaultValue:=DbFieldDefault.GetFalse))
+            ' Whether the member is only listed in the group (018 ConfiguredSetButton's ACD member insert writes it).
+            m_DbFields.Add(New DBField(TableName, Fields.IsListOnly.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the member is only listed in the group."))
             Return m_DbFields
         End Function
 
