@@ -104,9 +104,6 @@ Public Class LatePaymentActions
             Exit Sub
         End If
 
-        Dim intDaysColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Days_Past_Due)).Ordinal
-        Dim intActionColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Action)).Ordinal
-
         Dim docLatePayment As New Document.LatePayment
         Dim schAccountOverdue As Schema.View.AccountOverdueBalance = docLatePayment.FieldAccount.SchAccount
         Dim dt As DataTable = DoSelectWithoutDisplay(schAccountOverdue.ViewName)
@@ -115,170 +112,186 @@ Public Class LatePaymentActions
             Exit Sub
         End If
 
+        Using log As New Common.Helpers.DAOCore.Log.ServiceLogHelper(p_modelState, dt.Rows.Count, True)
+
+            '   Look at the days past due for each qualified account
+            For Each drAccount As DataRow In dt.Rows
+                ManageOverdueAccounts_ProcessAccount(drAccount, dtLateActions, docLatePayment, log)
+            Next
+
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Takes the late-payment step due for one overdue account (a row of AccountOverdueBalance):
+    ''' dtLateActions holds the LatePaymentActions rows ordered by days past due. The log may be Nothing.
+    ''' </summary>
+    Friend Sub ManageOverdueAccounts_ProcessAccount(ByVal drAccount As DataRow, ByVal dtLateActions As DataTable, ByVal docLatePayment As Document.LatePayment,
+                                                   ByVal log As Common.Helpers.DAOCore.Log.ServiceLogHelper)
+        Dim schLates As New Common.Schema.LatePaymentActions
+        Dim intDaysColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Days_Past_Due)).Ordinal
+        Dim intActionColPos As Integer = dtLateActions.Columns(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Action)).Ordinal
+        Dim schAccountOverdue As Schema.View.AccountOverdueBalance = docLatePayment.FieldAccount.SchAccount
+
         Dim helpDao As New DAOHelper
         Dim schLastAction As New Schema.View.AccountLastOverdueActionDetail
         Dim fnLastOverdueActionGuid As String = schLastAction.Fn(Schema.View.AccountLastOverdueActionDetail.Fields.GUID)
 
+        Dim dt As DataTable = drAccount.Table
         Dim intDaysPastDueColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.Days_Past_Due)).Ordinal
 
         Dim intAcctGuidColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.GUID)).Ordinal
         Dim intAcctNumColPos As Integer = dt.Columns(schAccountOverdue.Fn(Schema.View.AccountDaysPastDue.Fields.Account_Number)).Ordinal
 
-        Using log As New Common.Helpers.DAOCore.Log.ServiceLogHelper(p_modelState, dt.Rows.Count, True)
+        Dim guidAcct As Guid = drAccount.Item(intAcctGuidColPos)
+        Dim intDaysPastDue As Integer = drAccount.Item(intDaysPastDueColPos)
+        ' The scalar is converted to an integer and compared with DaysPastDue thresholds,
+        ' so it holds the day threshold of the last action taken. DBNull means no action
+        ' has been taken yet and becomes 0.
+        Dim scalar As Object = ExecuteScalarByRecord(helpDao, schLastAction.ViewName, fnLastOverdueActionGuid, guidAcct)
+        Dim intLastAction As Integer = 0
 
-            '   Look at the days past due for each qualified account
-            For Each drAccount As DataRow In dt.Rows
-                Dim guidAcct As Guid = drAccount.Item(intAcctGuidColPos)
-                Dim intDaysPastDue As Integer = drAccount.Item(intDaysPastDueColPos)
-                ' The scalar is converted to an integer and compared with DaysPastDue thresholds,
-                ' so it holds the day threshold of the last action taken. DBNull means no action
-                ' has been taken yet and becomes 0.
-                Dim scalar As Object = ExecuteScalarByRecord(helpDao, schLastAction.ViewName, fnLastOverdueActionGuid, guidAcct)
-                Dim intLastAction As Integer = 0
+        If Not scalar Is DBNull.Value Then
+            intLastAction = CInt(scalar)
+        End If
 
-                If Not scalar Is DBNull.Value Then
-                    intLastAction = CInt(scalar)
-                End If
+        Dim acctNumber As String = drAccount.Item(intAcctNumColPos).ToString
+        Dim logMessage As String = "Processing account, " & acctNumber
 
-                Dim acctNumber As String = drAccount.Item(intAcctNumColPos).ToString
-                Dim logMessage As String = "Processing account, " & acctNumber
+        log?.IncrementRecordNumber()
 
-                log.IncrementRecordNumber()
+        ' At BasicInfo, one line is written per account. At other levels the prefix gains
+        ' ": " so the step messages below read as "Processing account, X: step".
+        If log Is Nothing Then
+        ElseIf log.NotificationLevel = Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal Then
+            log?.UpdateMessage(logMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
+        Else
+            logMessage = logMessage & ": "
+            log?.UpdateMessage(logMessage & "Checking days past due.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
+        End If
 
-                ' At BasicInfo, one line is written per account. At other levels the prefix gains
-                ' ": " so the step messages below read as "Processing account, X: step".
-                If log.NotificationLevel = Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal Then
-                    log.UpdateMessage(logMessage, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal)
-                Else
-                    logMessage = logMessage & ": "
-                    log.UpdateMessage(logMessage & "Checking days past due.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
-                End If
+        '   See if there is an action to be taken
+        If intLastAction <= 0 AndAlso intDaysPastDue <= 0 Then
+            ' An account with no earlier action and no days past due needs nothing.
+            Return
+        End If
 
-                '   See if there is an action to be taken
-                If intLastAction <= 0 AndAlso intDaysPastDue <= 0 Then
-                    ' An account with no earlier action and no days past due needs nothing.
-                    Continue For
-                End If
+        '   There is an action to take on this account.  Get the actions
 
-                '   There is an action to take on this account.  Get the actions
+        '   Set the account into the document
+        docLatePayment.FieldAccount.RelatedDataRow = drAccount
 
-                '   Set the account into the document
-                docLatePayment.FieldAccount.RelatedDataRow = drAccount
+        log?.UpdateMessage(logMessage & "Checking account ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
 
-                log.UpdateMessage(logMessage & "Checking account ownership.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
+        '   Load the account's owning individual
+        '
+        '   Is this billing account consolidated?
+        Dim schConList As New Schema.View.AccountConsolidatedList
+        ' A row in the consolidated list means the account belongs to an individual. That
+        ' individual and their commanding officer are loaded before any step is chosen.
+        Dim dtCon As DataTable = DoSelectWithoutDisplay(schConList.ViewName, New Search.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.GUID), "=", guidAcct, DbType.Guid))
 
-                '   Load the account's owning individual
-                '
-                '   Is this billing account consolidated?
-                Dim schConList As New Schema.View.AccountConsolidatedList
-                ' A row in the consolidated list means the account belongs to an individual. That
-                ' individual and their commanding officer are loaded before any step is chosen.
-                Dim dtCon As DataTable = DoSelectWithoutDisplay(schConList.ViewName, New Search.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.GUID), "=", guidAcct, DbType.Guid))
+        If Not ADOMod.IsDataTableWithRows(dtCon) Then
+            '   The account is NOT consolidated.  Get the ACTION for days past due.
+            Dim drLatesForAccount As DataRow() = dtLateActions.Select(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Action) & " = " & Common.Schema.LatePaymentActions.Action.AssignAccount)
 
-                If Not ADOMod.IsDataTableWithRows(dtCon) Then
-                    '   The account is NOT consolidated.  Get the ACTION for days past due.
-                    Dim drLatesForAccount As DataRow() = dtLateActions.Select(schLates.Fn(Common.Schema.LatePaymentActions.Fields.Action) & " = " & Common.Schema.LatePaymentActions.Action.AssignAccount)
-
-                    ' Unconsolidated accounts run every AssignAccount action regardless of days
-                    ' past due, then move on to the next account.
-                    For Each drLateNotice As DataRow In drLatesForAccount
-                        '   Perform the action here
-                        ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLateNotice, schLates)
-                    Next
-                    Continue For
-                Else
-                    '   The account is consolidated.  Get the individual guid
-                    Dim drConsol As DataRow = dtCon.Rows(0)
-                    Dim guidSubscriber As Guid = GuidHelper.ObjectToGuid(drConsol.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.SubscriberGUID)))
-                    If guidSubscriber = Guid.Empty Then
-                        '   This should never really happen, but just in case...
-                        Continue For
-                    End If
-
-                    '   Load the individual's information
-                    log.UpdateMessage(logMessage & "Loading related subscriber record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
-                    Dim schSubMain As Schema.SubscriberMain = docLatePayment.FieldSubcriber.SchSubcriber
-                    Dim dtSub As DataTable = DoSelectWithoutDisplay(schSubMain.TableName, New Search.Item(schSubMain.Fn(Schema.SubscriberMain.Fields.GUID), "=", guidSubscriber, DbType.Guid))
-                    ' The subscriber row must exist. Rows(0) throws on an empty table and ends the
-                    ' whole run.
-                    docLatePayment.FieldSubcriber.RelatedDataRow = dtSub.Rows(0)
-
-                    log.UpdateMessage(logMessage & "Loading commanding officer record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
-                    Dim schResolvedOfficer As New Schema.View.SubCommandingOfficerResolved
-                    ' When the resolved view gives no officer, the officer row is not reloaded
-                    ' here.
-                    Dim guidOfficer As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(helpDao, schResolvedOfficer.ViewName, schResolvedOfficer.FnAdditional(Schema.View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficer), guidSubscriber, schResolvedOfficer.Fn(Schema.SubscriberMain.Fields.GUID)))
-
-                    '   Load the individusl's commanding officer
-                    If guidOfficer <> Guid.Empty Then
-                        Dim schOfficerMain As Schema.CommandingOfficer = docLatePayment.FieldCommandingOfficer.SchOfficer
-                        Dim dtOfficer As DataTable = DoSelectWithoutDisplay(schOfficerMain.TableName, New Search.Item(schOfficerMain.Fn(Schema.CommandingOfficer.Fields.GUID), "=", guidOfficer, DbType.Guid))
-                        docLatePayment.FieldCommandingOfficer.RelatedDataRow = dtOfficer.Rows(0)
-                    End If
-
-
-                    '   Subscriber is all set.
-                    '   Now see if the status needs to be set back to current.
-
-                    If intLastAction > 0 And intDaysPastDue = 0 Then
-                        '   The status needs to be set back to current.
-                        log.UpdateMessage(logMessage & "Setting status to current.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
-
-                        '   Resolve this account
-                        Dim drLateNotice As DataRow = Nothing
-
-                        '   Find the resolve action
-                        For Each drLatesActions As DataRow In dtLateActions.Rows
-                            ' The scan ends at the first zero-day row whatever its action code. If
-                            ' that row is not Resolve, drLateNotice stays Nothing, and the call
-                            ' below neither acts nor writes history.
-                            Dim intLateDays As Int16 = CShort(drLatesActions(intDaysColPos))
-
-                            If intLateDays = 0 Then
-                                Dim lateActionCode As Common.Schema.LatePaymentActions.Action = CByte(drLatesActions(intActionColPos))
-
-                                If lateActionCode = Common.Schema.LatePaymentActions.Action.Resolve Then
-                                    drLateNotice = drLatesActions
-                                End If
-
-                                '   Instead of just accepting the path that our #days past does NOT appear in the action table
-                                '   the first ZERO appearance is considered to be the resolve action.
-                                '   To override this logic, ADD the ACTION CODE => RESOLVE
-
-                                Exit For
-                            End If
-                        Next
-
-                        '   Perform the action here
-                        ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLateNotice, schLates)
-                    Else
-                        '   What is their status?
-                        '   Find the ACTION for this days past due
-
-                        For Each drLatesActions As DataRow In dtLateActions.Rows
-                            ' At most one step is taken per run. It is the first positive
-                            ' threshold above the last action and no greater than the days past
-                            ' due. Example: thresholds 30, 60 and 90, last action 30, and 75 days
-                            ' due. 30 is skipped, 60 is performed and the loop stops. At 95 days,
-                            ' 60 is still the step taken, and 90 waits for a later run.
-                            Dim intLateDays As Int16 = CShort(drLatesActions(intDaysColPos))
-
-                            If intLateDays > intDaysPastDue Then
-                                Exit For
-                            End If
-
-                            If intLateDays > 0 AndAlso intLateDays > intLastAction Then
-                                log.UpdateMessage(logMessage & "Setting next overdue status.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
-                                '   Perform the action here
-                                ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLatesActions, schLates)
-                                Exit For
-                            End If
-                        Next
-                    End If
-                End If
+            ' Unconsolidated accounts run every AssignAccount action regardless of days
+            ' past due, then move on to the next account.
+            For Each drLateNotice As DataRow In drLatesForAccount
+                '   Perform the action here
+                ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLateNotice, schLates)
             Next
+            Return
+        Else
+            '   The account is consolidated.  Get the individual guid
+            Dim drConsol As DataRow = dtCon.Rows(0)
+            Dim guidSubscriber As Guid = GuidHelper.ObjectToGuid(drConsol.Item(schConList.Fn(Schema.View.AccountConsolidatedList.Fields.SubscriberGUID)))
+            If guidSubscriber = Guid.Empty Then
+                '   This should never really happen, but just in case...
+                Return
+            End If
 
-        End Using
+            '   Load the individual's information
+            log?.UpdateMessage(logMessage & "Loading related subscriber record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
+            Dim schSubMain As Schema.SubscriberMain = docLatePayment.FieldSubcriber.SchSubcriber
+            Dim dtSub As DataTable = DoSelectWithoutDisplay(schSubMain.TableName, New Search.Item(schSubMain.Fn(Schema.SubscriberMain.Fields.GUID), "=", guidSubscriber, DbType.Guid))
+            ' The subscriber row must exist. Rows(0) throws on an empty table and ends the
+            ' whole run.
+            docLatePayment.FieldSubcriber.RelatedDataRow = dtSub.Rows(0)
+
+            log?.UpdateMessage(logMessage & "Loading commanding officer record.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
+            Dim schResolvedOfficer As New Schema.View.SubCommandingOfficerResolved
+            ' When the resolved view gives no officer, the officer row is not reloaded
+            ' here.
+            Dim guidOfficer As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(helpDao, schResolvedOfficer.ViewName, schResolvedOfficer.FnAdditional(Schema.View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficer), guidSubscriber, schResolvedOfficer.Fn(Schema.SubscriberMain.Fields.GUID)))
+
+            '   Load the individusl's commanding officer
+            If guidOfficer <> Guid.Empty Then
+                Dim schOfficerMain As Schema.CommandingOfficer = docLatePayment.FieldCommandingOfficer.SchOfficer
+                Dim dtOfficer As DataTable = DoSelectWithoutDisplay(schOfficerMain.TableName, New Search.Item(schOfficerMain.Fn(Schema.CommandingOfficer.Fields.GUID), "=", guidOfficer, DbType.Guid))
+                docLatePayment.FieldCommandingOfficer.RelatedDataRow = dtOfficer.Rows(0)
+            End If
+
+
+            '   Subscriber is all set.
+            '   Now see if the status needs to be set back to current.
+
+            If intLastAction > 0 And intDaysPastDue = 0 Then
+                '   The status needs to be set back to current.
+                log?.UpdateMessage(logMessage & "Setting status to current.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
+
+                '   Resolve this account
+                Dim drLateNotice As DataRow = Nothing
+
+                '   Find the resolve action
+                For Each drLatesActions As DataRow In dtLateActions.Rows
+                    ' The scan ends at the first zero-day row whatever its action code. If
+                    ' that row is not Resolve, drLateNotice stays Nothing, and the call
+                    ' below neither acts nor writes history.
+                    Dim intLateDays As Int16 = CShort(drLatesActions(intDaysColPos))
+
+                    If intLateDays = 0 Then
+                        Dim lateActionCode As Common.Schema.LatePaymentActions.Action = CByte(drLatesActions(intActionColPos))
+
+                        If lateActionCode = Common.Schema.LatePaymentActions.Action.Resolve Then
+                            drLateNotice = drLatesActions
+                        End If
+
+                        '   Instead of just accepting the path that our #days past does NOT appear in the action table
+                        '   the first ZERO appearance is considered to be the resolve action.
+                        '   To override this logic, ADD the ACTION CODE => RESOLVE
+
+                        Exit For
+                    End If
+                Next
+
+                '   Perform the action here
+                ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLateNotice, schLates)
+            Else
+                '   What is their status?
+                '   Find the ACTION for this days past due
+
+                For Each drLatesActions As DataRow In dtLateActions.Rows
+                    ' At most one step is taken per run. It is the first positive
+                    ' threshold above the last action and no greater than the days past
+                    ' due. Example: thresholds 30, 60 and 90, last action 30, and 75 days
+                    ' due. 30 is skipped, 60 is performed and the loop stops. At 95 days,
+                    ' 60 is still the step taken, and 90 waits for a later run.
+                    Dim intLateDays As Int16 = CShort(drLatesActions(intDaysColPos))
+
+                    If intLateDays > intDaysPastDue Then
+                        Exit For
+                    End If
+
+                    If intLateDays > 0 AndAlso intLateDays > intLastAction Then
+                        log?.UpdateMessage(logMessage & "Setting next overdue status.", Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed)
+                        '   Perform the action here
+                        ManageOverdueAccounts_PerformLatePaymentAction(guidAcct, docLatePayment, drLatesActions, schLates)
+                        Exit For
+                    End If
+                Next
+            End If
+        End If
     End Sub
 
     Private Sub ManageOverdueAccounts_PerformLatePaymentAction(ByVal acctGuid As Guid, ByVal docLatePayment As Document.LatePayment,

@@ -7,7 +7,11 @@ namespace Unique.DTO.Table.CESRepairQueue
 		 /// </summary>
 		 RelinkBillingPeriodImportedTransfer = 0,
 		 SummarizeAndTransferCalls = 1,
-		 CreateMissingChargeOriginalGUID = 2,
-		 ConvertImportedCallToImportChargeAndTransfer = 3,
+		 /// <summary>
+		 /// The runner's names for the two repairs that the client queues: the relink of the
+		 /// imported transfers to their original charge records, and the summary of the calls.
+		 /// </summary>
+		 CreateMissingChargeOriginalGUID = RelinkBillingPeriodImportedTransfer,
+		 ConvertImportedCallToImportChargeAndTransfer = SummarizeAndTransferCalls,
 	}
 }
