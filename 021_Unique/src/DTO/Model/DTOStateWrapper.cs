@@ -275,11 +275,12 @@ namespace Unique.DTO.Model
 		private void SaveInternal()
 		{
 			IDAOManager oManager = DAOFactory.CreateGeneralDAOManager(null);
-			// Each save without a connection opens its own connection manager, set to begin and
-			// commit a transaction.
+			// Each save without a connection opens its own connection manager and transaction and
+			// commits it (disposing the manager with an open transaction rolls it back).
 			using (IConnectionManager cnx = oManager.CreateConnectionManager(ConnectionInitializationBehavior.BeginAndCommitTransaction))
 			{
 				this.SaveInternal(cnx);
+				cnx.CommitTransaction();
 			}
 		}
 
