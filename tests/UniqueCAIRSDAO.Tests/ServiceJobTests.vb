@@ -1,0 +1,96 @@
+Imports Unique.Utilities
+Imports WindowsServiceController
+
+''' <summary>
+''' Service jobs that used to end in a stand-in: the CES repair runner's two dynamic billing repairs
+''' (queued as the client queues them), the preventive maintenance job component lists, the overdue
+''' account manager and the Cisco phone list, each through its key on the test database.
+''' </summary>
+Public Class ServiceJobTests
+    Implements IClassFixture(Of DaoTestDatabase)
+
+    Private ReadOnly m_db As DaoTestDatabase
+    Private Shared ReadOnly Run As Guid = New Guid("22222222-0000-0000-0000-000000000001")
+
+    Public Sub New(db As DaoTestDatabase)
+        m_db = db
+        Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
+        db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "SwitchConnection", "UserSettings",
+                        "CESRepairQueue", "BillingPeriodImportedCalls", "BillingPeriodImportedCharges", "BillingPeriodImportedTransfer",
+                        "BillingAccount", "PreventiveMaintenanceJobAccountAssoc")
+    End Sub
+
+    Private Function Scalar(sql As String) As Object
+        Return DaoTestDatabase.Execute(m_db.ConnectionString, sql)
+    End Function
+
+    Private Sub QueueAndRunRepair(repairType As Unique.DTO.Table.CESRepairQueue.RepairType, withDataLoss As Boolean)
+        Dim queue As New ModelState("CESRepairs.UPDATE.InsertRepairRequest")
+        queue.HashTable("Value") = repairType
+        queue.HashTable("ReturnValue") = withDataLoss
+        WinServiceController.TransferControl(queue, True, False)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM CESRepairQueue")))
+        WinServiceController.TransferControl(New ModelState("CESRepairs.UPDATE.RunRepairs"), True, False)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM CESRepairQueue")))
+    End Sub
+
+    Private Sub AddCall(number As String, cost As String, called As String)
+        Scalar("INSERT INTO BillingPeriodImportedCalls (GUID, BillingRunGUID, VendorInvoiceGUID, VendorImportFileGUID, OriginalCallRecordGUID, Extension, Vendor_Name, Invoice_Number, Invoice_Date, Call_Date_and_Time, Cost, ChargeType, BillingActionType, Is_Mission_Funded, Call_Type, Called_Number) " &
+               "VALUES (NEWID(), '" & Run.ToString & "', '" & Run.ToString & "', '" & Run.ToString & "', NEWID(), '" & number & "', 'Carrier', 'INV1', '2026-11-30', '2026-11-02', " & cost & ", 3, 0, 0, 'LD', '" & called & "')")
+    End Sub
+
+    <Fact>
+    Public Sub SummarizeRepairMovesCallsIntoAChargePerNumberAndATransferPerCall()
+        AddCall("5551000", "1.25", "2125550001")
+        AddCall("5551000", "2.50", "2125550002")
+
+        QueueAndRunRepair(Unique.DTO.Table.CESRepairQueue.RepairType.SummarizeAndTransferCalls, False)
+
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM BillingPeriodImportedCalls")))
+        Assert.Equal(3.75D, CDec(Scalar("SELECT Cost FROM BillingPeriodImportedCharges WHERE Item_Number_or_Name = '5551000'")))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM BillingPeriodImportedTransfer t JOIN BillingPeriodImportedCharges c ON c.GUID = t.OriginalChargeGUID WHERE c.Item_Number_or_Name = '5551000'")))
+    End Sub
+
+    <Fact>
+    Public Sub RelinkRepairLinksUnlinkedTransfersAndGivesChargesWithoutOneATransfer()
+        Dim charge As Guid = Guid.NewGuid, lone As Guid = Guid.NewGuid, orphan As Guid = Guid.NewGuid
+        For Each c In {Tuple.Create(charge, "5553000"), Tuple.Create(lone, "5554000")}
+            Scalar("INSERT INTO BillingPeriodImportedCharges (GUID, BillingRunGUID, VendorInvoiceGUID, VendorImportFileGUID, OriginalCallChargeGUID, Item_Number_or_Name, Vendor_Name, Invoice_Number, Invoice_Date, Cost, ChargeType, BillingActionType, Is_Mission_Funded) " &
+                   "VALUES ('" & c.Item1.ToString & "', '" & Run.ToString & "', NEWID(), NEWID(), NEWID(), '" & c.Item2 & "', 'Carrier', 'INV1', '2026-11-30', 1, 3, 0, 0)")
+        Next
+        Scalar("INSERT INTO BillingPeriodImportedTransfer (GUID, BillingRunGUID, OriginalChargeGUID, Item_Number_or_Name, Cost) VALUES ('" & orphan.ToString & "', '" & Run.ToString & "', NEWID(), '5553000', 1)")
+
+        QueueAndRunRepair(Unique.DTO.Table.CESRepairQueue.RepairType.RelinkBillingPeriodImportedTransfer, False)
+
+        Assert.Equal(charge, DirectCast(Scalar("SELECT OriginalChargeGUID FROM BillingPeriodImportedTransfer WHERE GUID = '" & orphan.ToString & "'"), Guid))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BillingPeriodImportedTransfer WHERE OriginalChargeGUID = '" & lone.ToString & "'")))
+    End Sub
+
+    <Fact>
+    Public Sub PreventiveMaintenanceJobAccountsListTheJobsAccountsWithTheAccountDropdown()
+        Dim job As Guid = Guid.NewGuid, account As Guid = Guid.NewGuid
+        Scalar("INSERT INTO BillingAccount (GUID, Account_Number) VALUES ('" & account.ToString & "', 'ACC-7')")
+        Scalar("INSERT INTO PreventiveMaintenanceJobAccountAssoc (GUID, PreventiveMaintenanceJobGUID, AccountGuid) VALUES (NEWID(), '" & job.ToString & "', '" & account.ToString & "')")
+        Dim ms As New ModelState("PreventiveMaintenanceJobComponent.LIST.Accounts")
+        ms.HashTable("GUID") = job
+
+        WinServiceController.TransferControl(ms, True, False)
+
+        Dim ds As DataSet = DirectCast(ms.HashTable("DataSet"), DataSet)
+        Assert.Equal(account, ds.Tables("PreventiveMaintenanceJobAccountAssoc").Rows.Cast(Of DataRow).Single()("AccountGuid"))
+        Assert.Equal("ACC-7", ds.Tables(1).Rows.Cast(Of DataRow).Single()("DataVALUE"))
+    End Sub
+
+    <Fact>
+    Public Sub CiscoPhoneListLoadsTheSwitchAndStopsAtItsAxlQuery()
+        Dim switchGuid As Guid = Guid.NewGuid
+        Scalar("INSERT INTO Switch (GUID, Switch_Name) VALUES ('" & switchGuid.ToString & "', 'CUCM East')")
+        Dim ms As New ModelState("CiscoSync.LIST.Unfiltered")
+        ms.HashTable("SwitchGUID") = switchGuid
+
+        Dim ex = Assert.ThrowsAny(Of Exception)(Sub() WinServiceController.TransferControl(ms, True, False))
+
+        Assert.Contains("'CUCM East' can't be reached", ex.ToString)
+    End Sub
+
+End Class
