@@ -17,7 +17,7 @@ Public Class ServiceJobTests
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "SwitchConnection", "UserSettings",
                         "CESRepairQueue", "BillingPeriodImportedCalls", "BillingPeriodImportedCharges", "BillingPeriodImportedTransfer",
-                        "BillingAccount", "PreventiveMaintenanceJobAccountAssoc")
+                        "BillingAccount", "PreventiveMaintenanceJobAccountAssoc", "LatePaymentActions", "LatePaymentActionHistory")
     End Sub
 
     Private Function Scalar(sql As String) As Object
@@ -79,6 +79,22 @@ Public Class ServiceJobTests
         Dim ds As DataSet = DirectCast(ms.HashTable("DataSet"), DataSet)
         Assert.Equal(account, ds.Tables("PreventiveMaintenanceJobAccountAssoc").Rows.Cast(Of DataRow).Single()("AccountGuid"))
         Assert.Equal("ACC-7", ds.Tables(1).Rows.Cast(Of DataRow).Single()("DataVALUE"))
+    End Sub
+
+    <Fact>
+    Public Sub OverdueAccountTakesTheActionsDueAndRecordsThem()
+        ' The overdue views (AccountOverdueBalance and the two it consults) as tables holding their rows.
+        Scalar("CREATE TABLE AccountOverdueBalance (GUID uniqueidentifier, Account_Number nvarchar(50), Due_Date datetime, Account_Type tinyint, Status tinyint, Statement_Balance decimal(19,4), " &
+               "Total_Pending_Payment_Amount decimal(19,4), Amount_Past_Due decimal(19,4), Balance_After_Pending_Payments decimal(19,4), BilledHistoryGUID uniqueidentifier, Days_Past_Due bigint)")
+        Scalar("CREATE TABLE AccountLastOverdueActionDetail (GUID uniqueidentifier)")
+        Scalar("CREATE TABLE AccountConsolidatedList (GUID uniqueidentifier, SubscriberGUID uniqueidentifier)")
+        Dim account As Guid = Guid.NewGuid, action As Guid = Guid.NewGuid
+        Scalar("INSERT INTO AccountOverdueBalance (GUID, Account_Number, Account_Type, Status, Days_Past_Due) VALUES ('" & account.ToString & "', 'ACC-9', 0, 0, 45)")
+        Scalar("INSERT INTO LatePaymentActions (GUID, Days_Past_Due, Action, Description) VALUES ('" & action.ToString & "', 30, " & CInt(Unique.CAIRS.Common.Schema.LatePaymentActions.Action.AssignAccount) & ", 'Assign')")
+
+        WinServiceController.TransferControl(New ModelState("WindowService.ManageOverdueAccounts"), True, False)
+
+        Assert.Equal(action, DirectCast(Scalar("SELECT LatePaymentActionGUID FROM LatePaymentActionHistory WHERE BillingAccountGUID = '" & account.ToString & "'"), Guid))
     End Sub
 
     <Fact>
