@@ -147,6 +147,42 @@ namespace Unique.Framework.Collect
         public Exception Error { get; set; }
 
         /// <summary>
+        /// Matches the raw records of the data's collect source against its match source, from the
+        /// record after the last processed one: lines are gathered until a pattern matches (its row
+        /// is saved) or none can (the first line is passed over). Stops at the end of the records.
+        /// </summary>
+        public static void MatchProcess(SingleSourceProcessData data)
+        {
+            using (var stream = new MatchStreamSource(data))
+            {
+                var lines = new List<MatchDataItemViewModel>();
+                MatchDataItemViewModel item;
+                while ((item = stream.TryPopRow()) != null)
+                {
+                    data.CancelToken.ThrowIfCancellationRequested();
+                    data.HadWork = true;
+                    lines.Add(item);
+                    while (lines.Count > 0)
+                    {
+                        var process = TryMatch(data.MatchSource, lines);
+                        if (process.MatchResult == MatchResult.NeedMoreData)
+                            break;
+                        if (process.MatchResult == MatchResult.Match)
+                        {
+                            stream.ManageDataBuffer(process);
+                            data.IncrementMatchCount();
+                        }
+                        else if (process.MatchResult == MatchResult.Error)
+                            stream.AddActiveToMatchError();
+                        else
+                            stream.AddActiveToUnmatched();
+                        lines.RemoveRange(0, process.Data.DataList.Count);
+                    }
+                }
+            }
+        }
+
+        /// <summary>
         /// Tries the source's patterns in list order on the lines that start at the first one. The
         /// first pattern that matches takes its lines and adds its row; when none matches, the result
         /// is NeedMoreData if a pattern wants more lines than given, else NoMatch. A failure gives Error.

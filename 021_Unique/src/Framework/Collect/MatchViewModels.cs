@@ -5,6 +5,7 @@ using System.ComponentModel;
 using System.Data;
 using System.Linq;
 using Unique.Bindable;
+using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table.MatchSource;
 using DTOMatchSource = Unique.DTO.Table.MatchSource.DTOBasic;
 using DTOMatchPattern = Unique.DTO.Table.MatchPattern.DTOBasic;
@@ -137,6 +138,52 @@ namespace Unique.Framework.Collect
         /// <summary>
         /// True while the record is not yet saved (a new match source).
         /// </summary>
+        /// <summary>
+        /// True for a source whose records go back into the raw records (its destination table is
+        /// CollectRawRecord): it prepares the raw data that another source matches, which runs it.
+        /// </summary>
+        public bool IsForPreProcessing => string.Equals(DTO.DestinationTable, Unique.DTO.Table.CollectRawRecord.SchemaDef.TableOrViewName, StringComparison.OrdinalIgnoreCase);
+
+        /// <summary>
+        /// The stored match source with its patterns (their lines with criteria, fields and
+        /// advanced fields with criteria), disjointed links and collect sources, each list in its
+        /// sort order; the loaded values are taken as the saved ones.
+        /// </summary>
+        public static MatchSourceViewModel Load(Guid matchSourceGuid)
+        {
+            var source = new MatchSourceViewModel { DTO = CommonQuery<DTOMatchSource>.Single(matchSourceGuid) };
+            foreach (var dtoPattern in CommonQuery<DTOMatchPattern>.List(matchSourceGuid, "MatchSourceGUID").OrderBy(p => p.MatchPatternOrder))
+            {
+                var pattern = new MatchPatternViewModel(source, dtoPattern);
+                foreach (var dtoLine in CommonQuery<DTOMatchPatternLine>.List(dtoPattern.GUID, "MatchPatternGUID").OrderBy(l => l.LineSortOrder))
+                {
+                    var line = new MatchLineViewModel(pattern, dtoLine);
+                    foreach (var dtoCriteria in CommonQuery<DTOMatchPatternLineCriteria>.List(dtoLine.GUID, "MatchPatternLineGUID").OrderBy(c => c.MatchSortOrder))
+                        line.CriteriaList.Add(new MatchCriteriaViewModel(line, dtoCriteria));
+                    pattern.LineList.Add(line);
+                    foreach (var dtoField in CommonQuery<DTOMatchPatternField>.List(dtoLine.GUID, "MatchPatternLineGUID"))
+                        pattern.FieldList.Add(new MatchFieldViewModel(pattern, dtoField));
+                }
+                var fields = pattern.FieldList.OrderBy(f => f.FieldSortOrder).ToList();
+                pattern.FieldList.Clear();
+                fields.ForEach(pattern.FieldList.Add);
+                foreach (var dtoIndirect in CommonQuery<DTOMatchPatternIndirectField>.List(dtoPattern.GUID, "MatchPatternGUID").OrderBy(f => f.FieldSortOrder))
+                {
+                    var indirect = new MatchIndirectFieldViewModel(pattern, dtoIndirect);
+                    foreach (var dtoCriteria in CommonQuery<DTOMatchPatternIndirectCriteria>.List(dtoIndirect.GUID, "MatchPatternIndirectFieldGUID").OrderBy(c => c.CriteriaSortOrder))
+                        indirect.CriteriaList.Add(new MatchIndirectCriteriaViewModel(indirect, dtoCriteria));
+                    pattern.IndirectFieldList.Add(indirect);
+                }
+                source.PatternList.Add(pattern);
+            }
+            foreach (var dtoDisjointed in CommonQuery<DTOMatchDisjointedRecord>.List(matchSourceGuid, "MatchSourceGUID").OrderBy(d => d.MatchSortOrder))
+                source.DisjointedList.Add(new MatchDisjointedViewModel(source, dtoDisjointed));
+            foreach (var dtoAssoc in CommonQuery<DTOCollectMatchAssoc>.List(matchSourceGuid, "MatchSourceGUID"))
+                source.CollectAssocList.Add(new CollectSourceAssocViewModel(source, dtoAssoc));
+            source.AcceptChanges();
+            return source;
+        }
+
         public bool IsNew { get; set; }
 
         private DTOMatchSource m_savedDTO;
@@ -396,6 +443,33 @@ namespace Unique.Framework.Collect
         /// </summary>
         [Browsable(false)]
         public string DestinationTableName => string.IsNullOrEmpty(DTO.DestinationTable) ? Parent?.DTO.DestinationTable : DTO.DestinationTable;
+
+        /// <summary>
+        /// False for a disjointed partial record: it completes the record of its parent pattern
+        /// instead of being saved itself.
+        /// </summary>
+        [Browsable(false)]
+        public bool ShouldSaveCollectedData => DTO.ProcessedRecordType != (byte)ProcessedRecordType.Disjointed_Partial_Record;
+
+        /// <summary>What a saved record that already exists gets: the pattern's action, else the source's.</summary>
+        [Browsable(false)]
+        public ExistingRecordAction RecordActionEnum => (ExistingRecordAction)(DTO.ExistingRecordAction != 0 ? DTO.ExistingRecordAction : Parent?.DTO.ExistingRecordAction ?? 0);
+
+        private Unique.Meta.DBSchema.RootDefinition m_metaSchema;
+
+        /// <summary>The stored schema of the destination table (null when none is stored), read once.</summary>
+        [Browsable(false)]
+        public Unique.Meta.DBSchema.RootDefinition MetaSchema => m_metaSchema ?? (m_metaSchema = Unique.Meta.Util.MetaDB.LoadDBSchema(DestinationTableName));
+
+        /// <summary>The last stored record of this pattern's table that a matched record was merged into.</summary>
+        [Browsable(false)]
+        public DataRow DisjointedParentRow { get; private set; }
+
+        /// <summary>Keeps the stored record that a matched record was merged into as the disjointed parent.</summary>
+        public void TrackDisjointedParentRow(DataRow row)
+        {
+            DisjointedParentRow = row;
+        }
 
         [Browsable(false)] public ObservableCollection<MatchLineViewModel> LineList { get; } = new ObservableCollection<MatchLineViewModel>();
         [Browsable(false)] public ObservableCollection<MatchFieldViewModel> FieldList { get; } = new ObservableCollection<MatchFieldViewModel>();

@@ -5,21 +5,14 @@ using System.Threading.Tasks;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table;
-using Unique.DTO.Table.CollectBlockValidationFailed;
 using Unique.DTO.Table.CollectDataMapping;
 using Unique.DTO.Table.CollectErrorLog;
-using Unique.DTO.Table.CollectinterruptRecord;
 using Unique.DTO.Table.CollectMatchAssoc;
 using Unique.DTO.Table.CollectRawRecord;
 using Unique.DTO.Table.CollectSource;
 using Unique.DTO.Table.MatchSource;
-using Unique.DTO.Ttool;
 using Unique.Framework.CESService;
-using Unique.Framework.Queue.Repository;
-using Unique.Meta.Helper;
 using Unique.Meta.Process;
-using Unique.Meta.Query;
-using Unique.Meta.Query.Old;
 using Unique.Utilities;
 using Unique.Utilities.Search;
 using DTOCollectSource = Unique.DTO.Table.CollectSource.DTOBasic;
@@ -99,7 +92,7 @@ namespace Unique.Framework.Collect
 
         private void RunIdleSources()
         {
-            var lst = DAODataCommand.CommonQuery<DTOCollectSource>.List(false);
+            var lst = CommonQuery<DTOCollectSource>.List(false);
 
             foreach (var source in lst)
             {
@@ -126,13 +119,13 @@ namespace Unique.Framework.Collect
                 LstData.Add(thisData);
             }
             int cntx = LstTask.Count;
-            LogHelper.UpdateMessage($"{cntx} raw data processing task{cntx.Pluralize("s")} currently running.", DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic);
+            LogHelper.UpdateMessage($"{cntx} raw data processing task{StringManip.Pluralize(cntx, "s")} currently running.", DTO.Table.ServiceManagerLogging.NotificationLevel.Diagnostic);
         }
 
         private void Start(SingleSourceProcessData thisData)
         {
             // A source with no associations ends at once and reports no work.
-            var lstAssoc = DAODataCommand.CommonQuery<DTOCollectMatchAssoc>.List(thisData.CollectDTO.GUID, "CollectSourceGUID");
+            var lstAssoc = CommonQuery<DTOCollectMatchAssoc>.List(thisData.CollectDTO.GUID, "CollectSourceGUID");
             if (lstAssoc.Count == 0)
                 return;
             foreach (var rel in lstAssoc)

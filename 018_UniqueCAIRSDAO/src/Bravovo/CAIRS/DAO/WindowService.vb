@@ -240,7 +240,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.CollectRawData"
 					Unique.Framework.Collect.CollectRawDataCESProcess.RunProcess(p_modelState)
 				Case "WindowService.ProcessRawData"
-					Unique.Framework.Collect.ProcessRawDataCESProcessStandIn.RunProcess(p_modelState)
+					Unique.Framework.Collect.ProcessRawDataCESProcess.RunProcess(p_modelState)
 				' Keys not listed here are handed to DAOBase, which gives them its own handling.
 				Case Else
 					MyBase.ManageCustomActionKey(p_modelState)
