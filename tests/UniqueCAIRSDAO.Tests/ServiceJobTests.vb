@@ -17,7 +17,9 @@ Public Class ServiceJobTests
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "SwitchConnection", "UserSettings",
                         "CESRepairQueue", "BillingPeriodImportedCalls", "BillingPeriodImportedCharges", "BillingPeriodImportedTransfer",
-                        "BillingAccount", "PreventiveMaintenanceJobAccountAssoc", "LatePaymentActions", "LatePaymentActionHistory")
+                        "BillingAccount", "PreventiveMaintenanceJobAccountAssoc", "LatePaymentActions", "LatePaymentActionHistory", "AddressType",
+                        "CollectSource", "CollectSession", "CollectBlock", "CollectRawRecord", "CollectBlockLastProcessed", "CollectMatchAssoc", "CollectErrorLog",
+                        "MatchSource", "MatchPattern", "MatchPatternLine", "MatchPatternLineCriteria", "MatchPatternField", "MatchPatternIndirectField", "MatchPatternIndirectCriteria", "MatchDisjointedRecord")
     End Sub
 
     Private Function Scalar(sql As String) As Object
@@ -95,6 +97,29 @@ Public Class ServiceJobTests
         WinServiceController.TransferControl(New ModelState("WindowService.ManageOverdueAccounts"), True, False)
 
         Assert.Equal(action, DirectCast(Scalar("SELECT LatePaymentActionGUID FROM LatePaymentActionHistory WHERE BillingAccountGUID = '" & account.ToString & "'"), Guid))
+    End Sub
+
+    <Fact>
+    Public Sub ProcessRawDataSavesTheMatchedRecordsOfACollectSourceOnce()
+        Dim source As Guid = Guid.NewGuid, session As Guid = Guid.NewGuid, block As Guid = Guid.NewGuid, match As Guid = Guid.NewGuid, pattern As Guid = Guid.NewGuid, line As Guid = Guid.NewGuid
+        Scalar("INSERT INTO CollectSource (GUID, Collection_Source_Name) VALUES ('" & source.ToString & "', 'Raw')")
+        Scalar("INSERT INTO CollectSession (GUID, CollectSourceGUID, CollectLocationGUID, Collection_Process_Name, Collection_Process_Version, Session_Start_Date) VALUES ('" & session.ToString & "', '" & source.ToString & "', NEWID(), 'upload', '1', '2026-12-01')")
+        Scalar("INSERT INTO CollectBlock (GUID, CollectSessionGUID, Block_Sequence_Number, Block_Start_Date) VALUES ('" & block.ToString & "', '" & session.ToString & "', 1, '2026-12-01')")
+        For Each raw In {"AT Mailing", "XX noise", "AT Billing"}
+            Scalar("INSERT INTO CollectRawRecord (GUID, CollectBlockGUID, Collect_Date, Collected_Data, Record_Sequence_Number) VALUES (NEWID(), '" & block.ToString & "', '2026-12-01', '" & raw & "', (SELECT COUNT(*) + 1 FROM CollectRawRecord))")
+        Next
+        Scalar("INSERT INTO MatchSource (GUID, Match_Source_Name, Match_Source_Disabled, Match_Source_Data_Format, Destination_Table, Delimiter_Translation_Type, Existing_Record_Action) VALUES ('" & match.ToString & "', 'Types', 0, 0, 'AddressType', 0, 0)")
+        Scalar("INSERT INTO MatchPattern (GUID, MatchSourceGUID, Pattern_Name, Match_Pattern_Order, Processed_Record_Type, Existing_Record_Action) VALUES ('" & pattern.ToString & "', '" & match.ToString & "', 'Type', 1, 0, 0)")
+        Scalar("INSERT INTO MatchPatternLine (GUID, MatchPatternGUID, Line_Identifier_Name, Line_Number, Line_Sort_Order) VALUES ('" & line.ToString & "', '" & pattern.ToString & "', 'Type', 1, 1)")
+        Scalar("INSERT INTO MatchPatternLineCriteria (GUID, MatchPatternLineGUID, Match_Position, Match_Search_Type, Match_Value, Value_Translation_Type, Match_Sort_Order) VALUES (NEWID(), '" & line.ToString & "', 1, 'Equals', 'AT', 0, 1)")
+        Scalar("INSERT INTO MatchPatternField (GUID, MatchPatternLineGUID, TableName, FieldName, Field_Start_Position, Data_Length, Field_Sort_Order) VALUES (NEWID(), '" & line.ToString & "', 'AddressType', 'Address_Type', 4, 20, 1)")
+        Scalar("INSERT INTO CollectMatchAssoc (GUID, CollectSourceGUID, MatchSourceGUID) VALUES (NEWID(), '" & source.ToString & "', '" & match.ToString & "')")
+
+        WinServiceController.TransferControl(New ModelState("WindowService.ProcessRawData"), True, False)
+        WinServiceController.TransferControl(New ModelState("WindowService.ProcessRawData"), True, False)
+
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM AddressType WHERE Address_Type IN ('Mailing', 'Billing')")))
+        Assert.Equal(3L, CLng(Scalar("SELECT Last_Record_Sequence FROM CollectBlockLastProcessed WHERE CollectBlockGUID = '" & block.ToString & "'")))
     End Sub
 
     <Fact>
