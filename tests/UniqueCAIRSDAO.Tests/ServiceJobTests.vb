@@ -7,7 +7,7 @@ Imports WindowsServiceController
 ''' account manager and the Cisco phone list, each through its key on the test database.
 ''' </summary>
 Public Class ServiceJobTests
-    Implements IClassFixture(Of DaoTestDatabase)
+    Implements IClassFixture(Of DaoTestDatabase), IDisposable
 
     Private ReadOnly m_db As DaoTestDatabase
     Private Shared ReadOnly Run As Guid = New Guid("22222222-0000-0000-0000-000000000001")
@@ -15,11 +15,21 @@ Public Class ServiceJobTests
     Public Sub New(db As DaoTestDatabase)
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
+        SignOut()
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "SwitchConnection", "UserSettings",
                         "CESRepairQueue", "BillingPeriodImportedCalls", "BillingPeriodImportedCharges", "BillingPeriodImportedTransfer",
                         "BillingAccount", "PreventiveMaintenanceJobAccountAssoc", "LatePaymentActions", "LatePaymentActionHistory", "AddressType",
                         "CollectSource", "CollectSession", "CollectBlock", "CollectRawRecord", "CollectBlockLastProcessed", "CollectMatchAssoc", "CollectErrorLog",
                         "MatchSource", "MatchPattern", "MatchPatternLine", "MatchPatternLineCriteria", "MatchPatternField", "MatchPatternIndirectField", "MatchPatternIndirectCriteria", "MatchDisjointedRecord")
+    End Sub
+
+    ''' <summary>A signed-in user belongs to one class's database: each test signs in afresh.</summary>
+    Private Shared Sub SignOut()
+        Unique.CoreBase.Root.CoreManager.Value.Memory.Session("PrivilegeSessionKey") = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SignOut()
     End Sub
 
     Private Function Scalar(sql As String) As Object
