@@ -1,6 +1,6 @@
-// Stand-ins for the call pricing engines the reprice request runs (the QTel 5000 rate pricing and the
-// UCE pricing by pricing group, whose base CallPricingBase/PricingManagerBase no part holds). They do
-// no work.
+// Stand-in for the QTel 5000 call pricing engine that the reprice request runs when the call pricing
+// source is QTel 5000: its rating rules and rate data are described nowhere in the repository. (The
+// UCE pricing by pricing group is 021 Framework/CallRecord/UCEPricing.)
 using Unique.Framework.CESService;
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
@@ -18,24 +18,6 @@ namespace Unique.Framework.CallRecord.QTelPricing
         public static void RunProcess(ServiceLogHelper p_logHelper, ModelState p_modelState, UserPrivileges p_privs)
         {
             p_modelState.Exception = new UniqueException("The QTel 5000 call pricing is not part of this build.");
-        }
-    }
-}
-
-namespace Unique.Framework.CallRecord.UCEPricing
-{
-    /// <summary>
-    /// Stand-in: the call pricing by pricing group is not part of this build (021's
-    /// CallRecordPricingFromPricingGroup.cs stays left out: its engine base classes are missing).
-    /// </summary>
-    public class CallRecordPricingFromPricingGroup
-    {
-        /// <summary>
-        /// Sets the model state's exception to say that the pricing-group call pricing is not part of this build.
-        /// </summary>
-        public static void RunProcess(ServiceLogHelper p_logHelper, ModelState p_modelState, UserPrivileges p_privs)
-        {
-            p_modelState.Exception = new UniqueException("The pricing-group call pricing is not part of this build.");
         }
     }
 }

@@ -134,22 +134,27 @@ namespace Unique.DTO.Table.CallRecord
     [Unique.Utilities.DTO.Reflection.Column("VendorMediaImportPrjGroupGUID")]    
     public  Nullable<Guid> VendorMediaImportPrjGroupGUID { get; set; }
 
+    [Unique.Utilities.DTO.Reflection.NotUpdateable]
     [Unique.Lib.NPoco.Column("Call_Duration")]
     [Unique.Utilities.DTO.Reflection.Column("Call_Duration")]    
     public  Nullable<int> CallDuration { get; set; }
 
+    [Unique.Utilities.DTO.Reflection.NotUpdateable]
     [Unique.Lib.NPoco.Column("Minutes")]
     [Unique.Utilities.DTO.Reflection.Column("Minutes")]    
     public  string Minutes { get; set; }
 
+    [Unique.Utilities.DTO.Reflection.NotUpdateable]
     [Unique.Lib.NPoco.Column("Year_Month")]
     [Unique.Utilities.DTO.Reflection.Column("Year_Month")]    
     public  string YearMonth { get; set; }
 
+    [Unique.Utilities.DTO.Reflection.NotUpdateable]
     [Unique.Lib.NPoco.Column("IsBilled")]
     [Unique.Utilities.DTO.Reflection.Column("IsBilled")]    
     public  Nullable<bool> IsBilled { get; set; }
 
+    [Unique.Utilities.DTO.Reflection.NotUpdateable]
     [Unique.Lib.NPoco.Column("Date_Called")]
     [Unique.Utilities.DTO.Reflection.Column("Date_Called")]    
     public  Nullable<DateTime> DateCalled { get; set; }

@@ -4,7 +4,6 @@ using Unique.DTO.Model;
 using Unique.DTO.Table.CallRecord;
 using Unique.Framework.CESService;
 using Unique.Framework.Security.Model;
-using Unique.Lib.Logging.Settings;
 using Unique.Utilities;
 using RepriceRequestDTOBasic = Unique.DTO.Table.UCERepriceCallsRequest.DTOBasic;
 
