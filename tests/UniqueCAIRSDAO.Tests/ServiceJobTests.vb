@@ -20,7 +20,8 @@ Public Class ServiceJobTests
                         "CESRepairQueue", "BillingPeriodImportedCalls", "BillingPeriodImportedCharges", "BillingPeriodImportedTransfer",
                         "BillingAccount", "PreventiveMaintenanceJobAccountAssoc", "LatePaymentActions", "LatePaymentActionHistory", "AddressType",
                         "CollectSource", "CollectSession", "CollectBlock", "CollectRawRecord", "CollectBlockLastProcessed", "CollectMatchAssoc", "CollectErrorLog",
-                        "MatchSource", "MatchPattern", "MatchPatternLine", "MatchPatternLineCriteria", "MatchPatternField", "MatchPatternIndirectField", "MatchPatternIndirectCriteria", "MatchDisjointedRecord")
+                        "MatchSource", "MatchPattern", "MatchPatternLine", "MatchPatternLineCriteria", "MatchPatternField", "MatchPatternIndirectField", "MatchPatternIndirectCriteria", "MatchDisjointedRecord",
+                        "CallRecord", "UCE_RepriceCalls_Request", "UCE_CallTypes", "UCE_CallPricingGroup", "UCE_CallPricingSwitchAssoc", "UCE_CallTypePricing", "UCE_DialCodes", "UCE_CallDialRateZoneAssoc", "UCE_ZoneTimes", "UCE_Rates")
     End Sub
 
     ''' <summary>A signed-in user belongs to one class's database: each test signs in afresh.</summary>
@@ -130,6 +131,31 @@ Public Class ServiceJobTests
 
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM AddressType WHERE Address_Type IN ('Mailing', 'Billing')")))
         Assert.Equal(3L, CLng(Scalar("SELECT Last_Record_Sequence FROM CollectBlockLastProcessed WHERE CollectBlockGUID = '" & block.ToString & "'")))
+    End Sub
+
+    <Fact>
+    Public Sub RepriceRequestPricesTheCallsOfAPricingGroupSwitchAndCountsTheOthersSkipped()
+        Dim switchGuid As Guid = Guid.NewGuid, callType As Guid = Guid.NewGuid, group As Guid = Guid.NewGuid, codes As Guid = Guid.NewGuid, priced As Guid = Guid.NewGuid
+        ' The floating columns as the creator makes them (the test tables hold them as decimal).
+        Scalar("ALTER TABLE CallRecord ALTER COLUMN Duration float")
+        Scalar("ALTER TABLE UCE_CallTypePricing ALTER COLUMN First_Cost real")
+        Scalar("ALTER TABLE UCE_CallTypePricing ALTER COLUMN Other_Cost real")
+        Scalar("INSERT INTO SystemSettings (GUID, Setting_Name, Setting_Value, Data_Type, Min_Number_Value, Max_Number_Value, Category) VALUES (NEWID(), 'Call Pricing Source', 'PricingGroup', 0, 0, 0, 0)")
+        Scalar("INSERT INTO UCE_CallTypes (GUID, Call_Type) VALUES ('" & callType.ToString & "', 'LD')")
+        Scalar("INSERT INTO UCE_CallPricingGroup (GUID, Call_Pricing_Group) VALUES ('" & group.ToString & "', 'Main')")
+        Scalar("INSERT INTO UCE_CallPricingSwitchAssoc (SwitchGUID, CallPricingGroupGUID) VALUES ('" & switchGuid.ToString & "', '" & group.ToString & "')")
+        Scalar("INSERT INTO UCE_DialCodes (GUID, DialCodesGroupGUID, Code, Abbv, Country, State, City) VALUES (NEWID(), '" & codes.ToString & "', '212', 'NY', 'USA', 'NY', 'New York')")
+        Scalar("INSERT INTO UCE_CallTypePricing (GUID, CallTypeGUID, CallPricingGroupGUID, First_Period, First_Cost, Other_Period, Other_Cost, Grace_Time, Adjustment, DialCodesGroupGUID, Use_Zone_Billing) " &
+               "VALUES (NEWID(), '" & callType.ToString & "', '" & group.ToString & "', 60, 10, 30, 5, 5, 0, '" & codes.ToString & "', 0)")
+        Scalar("INSERT INTO UCE_RepriceCalls_Request (GUID, Date_Time, Status, Reprice_Parameters) VALUES (NEWID(), '2026-12-15', 0, '')")
+        For Each c In {Tuple.Create(priced, "LD", "2125551234"), Tuple.Create(Guid.NewGuid, "Local", "5551234")}
+            Scalar("INSERT INTO CallRecord (GUID, Call_Type, Cost, SwitchGUID, Call_Date, Duration, Is_Priced, Extension, Called_Number) VALUES ('" & c.Item1.ToString & "', '" & c.Item2 & "', 0, '" & switchGuid.ToString & "', '2026-12-01', 1.5, 0, '5551000', '" & c.Item3 & "')")
+        Next
+
+        WinServiceController.TransferControl(New ModelState("WindowService.UPDATE.RepriceCalls"), True, False)
+
+        Assert.Equal("0.1500|New York", Scalar("SELECT CAST(Cost AS nvarchar(20)) + '|' + City FROM CallRecord WHERE GUID = '" & priced.ToString & "'"))
+        Assert.Equal("1|1|1", Scalar("SELECT CAST(Status AS nvarchar(3)) + '|' + CAST(Records_Updated AS nvarchar(9)) + '|' + CAST(Records_Skipped AS nvarchar(9)) FROM UCE_RepriceCalls_Request"))
     End Sub
 
     <Fact>
