@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.Utilities;
+using DTOSwitch = Unique.DTO.Table.Switch.DTOBasic;
 using ConnectionDTO = Unique.DTO.Table.SwitchConnection.DTOBasic;
 using ConnectionSchema = Unique.DTO.Table.SwitchConnection.SchemaDef;
 using ConnectionType = Unique.DTO.Table.SwitchConnection.ConnectionType;
@@ -53,6 +54,29 @@ namespace Unique.SwitchAPI.Cisco
         {
             string address = string.IsNullOrWhiteSpace(connection.ClientIPorHostName) ? connection.IPAddress : connection.ClientIPorHostName;
             return new UniqueException("The switch's AXL service (" + address + ") can't be reached.");
+        }
+
+        /// <summary>
+        /// The switch of the GUID with the login of its first connection (by connection priority).
+        /// A switch that is not found throws when throwIfMissing is set, else gives null.
+        /// </summary>
+        public static SwitchInstance GetSwitch(Guid switchGuid, ModelState p_modelState, bool throwIfMissing)
+        {
+            DTOSwitch dtoSwitch = CommonQuery<DTOSwitch>.TrySingle(switchGuid);
+            if (dtoSwitch == null)
+            {
+                if (throwIfMissing) throw new UniqueException("The switch " + switchGuid + " was not found.");
+                return null;
+            }
+            ConnectionDTO connection = CommonQuery<ConnectionDTO>.List(switchGuid, ConnectionSchema.FdSwitchGUID)
+                .OrderBy(c => c.ConnectionPriority ?? int.MaxValue).FirstOrDefault();
+            return new SwitchInstance { Guid = switchGuid, Name = dtoSwitch.SwitchName, UserName = connection?.UserName };
+        }
+
+        /// <summary>The IP address the switch reports for a phone: asked of the switch.</summary>
+        public static string GetPhoneIPAddress(SwitchInstance mySwitch, string deviceName)
+        {
+            return SwitchQuery.GetPhoneIPAddress(mySwitch, deviceName);
         }
     }
 }
