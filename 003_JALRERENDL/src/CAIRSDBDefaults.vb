@@ -480,7 +480,7 @@ Public Class CAIRSDBDefaults
         Dim tbl As New Common.Schema.SwitchConnectionKeyDefinition
         connectionKeyGuid = Guid.NewGuid
         Dim db As IDAOManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateSqlServerDAOManager(m_dbConStr)
-        Dim insertCmd As IInsertCommandBuilder = db.CreateInsertCommandBuilder(tbl.TableName)
+        Dim insertCmd As IInsertCommandBuilder = db.CreateInsertCommandBuilder("[" & tbl.TableName & "]")
         insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.GUID, False), connectionKeyGuid, DbType.Guid)
         insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key, False), connectionKey, DbType.String)
         insertCmd.AddField(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Description, False), desc, DbType.String)
@@ -497,7 +497,7 @@ Public Class CAIRSDBDefaults
         cmdBuilder.AddSelectClause()
         cmdBuilder.AddRawSQLText(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.GUID, False))
         cmdBuilder.AddFromClause()
-        cmdBuilder.AddRawSQLText(tbl.TableName)
+        cmdBuilder.AddRawSQLText("[" & tbl.TableName & "]")
         cmdBuilder.AddWhereClause()
         cmdBuilder.AddSQLExpression(tbl.Fn(Common.Schema.SwitchConnectionKeyDefinition.Fields.Connection_Key, False), "=", connectionKeyName, DbType.String)
         Using cmd As System.Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)

@@ -39,13 +39,26 @@ namespace Unique.Utilities
                     types = ex.Types.Where(t => t != null).ToArray();
                 }
 
-                foreach (Type type in types.Where(t => t.IsClass && !t.IsAbstract && typeof(T).IsAssignableFrom(t) && t != typeof(T)
-                                                       && t.GetConstructor(Type.EmptyTypes) != null))
+                foreach (Type type in types.Where(IsCreatable<T>))
                 {
                     result.Add((T)Activator.CreateInstance(type));
                 }
             }
             return result;
+        }
+
+        private static bool IsCreatable<T>(Type t)
+        {
+            try
+            {
+                return t.IsClass && !t.IsAbstract && typeof(T).IsAssignableFrom(t) && t != typeof(T)
+                       && t.GetConstructor(Type.EmptyTypes) != null;
+            }
+            catch (TypeLoadException)
+            {
+                // A type whose fields name an assembly this runtime lacks (WPF on Mono) is not one.
+                return false;
+            }
         }
     }
 }

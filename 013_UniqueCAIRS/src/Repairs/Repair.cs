@@ -103,7 +103,10 @@ namespace Unique.CAIRS.Repairs
         {
             // All repairs share one parameter set built from the current override connection, the
             // stored version and the metadata serialized to JSON.
-            ConversionDataParams oldParams = new ConversionDataParams(DAOSettings.OverrideConnectionString, new SqlConnection(DAOSettings.OverrideConnectionString), _CurrentVersion, new DbCreatorProgress(), JsonConvert.SerializeObject(_MetaJsonStorageObj));
+            // Repairs hand this connection to NPoco's Database, which needs it open (as the database creator's is).
+            SqlConnection connection = new SqlConnection(DAOSettings.OverrideConnectionString);
+            connection.Open();
+            ConversionDataParams oldParams = new ConversionDataParams(DAOSettings.OverrideConnectionString, connection, _CurrentVersion, new DbCreatorProgress(), JsonConvert.SerializeObject(_MetaJsonStorageObj));
             if (repairType == RepairType.BeforeSchemaUpdate)
             {
                 FixSystemMetadataMainTable(oldParams);

@@ -37,6 +37,8 @@ namespace Unique.Utilities
             {
                 foreach (Sql sql in sqlList)
                 {
+                    // A batch that its builder left empty (nothing to rename) has nothing to run.
+                    if (string.IsNullOrWhiteSpace(sql.SQL)) continue;
                     rows += db.Execute(sql);
                 }
                 transaction.Complete();

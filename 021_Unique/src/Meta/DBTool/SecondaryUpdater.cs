@@ -63,6 +63,9 @@ namespace Unique.Meta.DBTool
                 secondary.OnProgressUpdate += (value, description, maxValue, canCancel) => mainUpdater.ProgressUpdateFromDerived(value, description, maxValue);
                 secondary._importGuid = mainUpdater._importGuid;
 
+                // The repairs run on the connection in force; Run keeps it for the after-repairs, and the
+                // main Run puts the main one back.
+                Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = connString.ConnectionString;
                 mainUpdater.RunSecondaryBeforeRepair();
                 bool hasErrors = secondary.Run(connString.ConnectionString, mainUpdater.NonCombinedStorage, true, null, true);
                 mainUpdater.RunSecondaryAfterRepair();

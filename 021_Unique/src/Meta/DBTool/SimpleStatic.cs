@@ -61,6 +61,9 @@ namespace Unique.Meta.DBTool
                 "FROM INFORMATION_SCHEMA.COLUMNS c INNER JOIN INFORMATION_SCHEMA.TABLES t ON t.TABLE_NAME = c.TABLE_NAME " +
                 "LEFT OUTER JOIN INFORMATION_SCHEMA.VIEWS v ON v.TABLE_NAME = c.TABLE_NAME", conn))
             {
+                // A whole database's columns with each view's text can take longer than the
+                // default 30 seconds.
+                cmd.CommandTimeout = 0;
                 conn.Open();
                 using (SqlDataReader r = cmd.ExecuteReader())
                 {

@@ -39,8 +39,9 @@ namespace Unique.Meta.DBTool
             if (type == typeof(double)) return "Float";
             if (type == typeof(float)) return "Real";
             if (type == typeof(DateTime)) return "DateTime";
-            if (type == typeof(byte[]) || type == typeof(SqlBinary)) return "VarBinary(" + Length(field.MaxLength) + ")";
-            if (type == typeof(SqlDateTime)) return "rowversion";
+            // The generator writes a type's short name, which GetFieldType turns into object for the SqlTypes.
+            if (type == typeof(byte[]) || type == typeof(SqlBinary) || field.DataType == nameof(SqlBinary)) return "VarBinary(" + Length(field.MaxLength) + ")";
+            if (type == typeof(SqlDateTime) || field.DataType == nameof(SqlDateTime)) return "rowversion";
             return null;
         }
 
