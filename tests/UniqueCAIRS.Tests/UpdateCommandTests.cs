@@ -3,6 +3,8 @@ using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.IO;
 using System.Linq;
+using Newtonsoft.Json;
+using Unique.Meta.DBSchema;
 using Unique.Meta.DBTool;
 using Unique.Meta.Def;
 using Unique.Meta.Util;
@@ -82,6 +84,38 @@ namespace Unique.CAIRS.Tests
                     Assert.Equal(10, Scalar(db, "SELECT COUNT(*) FROM [Switch Connection Key]"));
                     Assert.Equal(24, Scalar(db, "SELECT COUNT(*) FROM BillingCyclePlan"));
                 }
+            }
+        }
+    }
+
+    /// <summary>The update's comparison of generated schema metadata with a table the database holds.</summary>
+    public class UpdateComparisonTests
+    {
+        [Fact]
+        public void GeneratedSqlTypeNamesGetColumnTypesAndAPrimaryKeyColumnIsNotMadeNullable()
+        {
+            using (var db = new ToolDatabase())
+            {
+                ToolDatabase.Execute(db.ConnectionString, "CREATE TABLE [Doc] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY)");
+                var doc = new RootDefinition { Key = "Doc", Caption = "Doc", Table = new TableDefinition() };
+                // As the generator writes them: a type's short name, and a key field not marked required.
+                doc.FieldList.Add(new FieldDefinition { Name = "GUID", DataType = "Guid" });
+                doc.FieldList.Add(new FieldDefinition { Name = "Data", DataType = "SqlBinary" });
+                doc.FieldList.Add(new FieldDefinition { Name = "VersionStamp", DataType = "SqlDateTime" });
+                var pk = new UniqueKeyDefinition { IndexName = "PK_Doc", TableKey = "Doc", IsPrimaryKey = true, IsClustered = true };
+                pk.FieldList.Add(IndexField.NewStandard("GUID"));
+                doc.Table.UniqueKeyList.Add(pk);
+                var storage = MetaJSONStorage.NewInit();
+                storage.PrimaryList.Add(new Unique.DTO.Table.SystemMetadataMain.DTOBasic { MetadataCategory = (byte)SystemMetadataCategory.SchemaObject,
+                    MetadataKey = "Doc", Caption = "Doc", JSONStandard = JsonConvert.SerializeObject(doc), JSONCustom = "" });
+
+                var compare = new MetadataToDatabaseCompare(storage, false, (v, d, m, c) => { });
+                compare.DoComparison(db.Util);
+                DatabaseProperties changes = compare.GetDbChanges();
+
+                Assert.False(compare.PrecheckErrorsFound, compare.PrecheckErrorMessages);
+                Assert.Equal(new[] { "ALTER TABLE [Doc] ADD [Data] VarBinary(max) NULL", "ALTER TABLE [Doc] ADD [VersionStamp] rowversion" },
+                    changes.AlterTables.Select(s => s.SYNTAX).OrderBy(s => s));
             }
         }
     }

@@ -290,6 +290,9 @@ namespace Unique.Meta.DBTool
 
             Dictionary<string, TableColumn> columns = _existing.Tables[schema.Key];
             string table = SyntaxText.Quote(schema.Key);
+            // SQL Server keeps a primary key's columns NOT NULL, whatever the field says.
+            var keyFields = new HashSet<string>(schema.Table.UniqueKeyList.Where(k => k.IsPrimaryKey == true)
+                .SelectMany(k => k.FieldList).Select(f => f.FieldName), StringComparer.OrdinalIgnoreCase);
             foreach (FieldDefinition field in schema.FieldList.Where(IsPhysical))
             {
                 TableColumn column;
@@ -302,7 +305,7 @@ namespace Unique.Meta.DBTool
                     });
                     _tablesChanged = true;
                 }
-                else if (ColumnDiffers(field, column))
+                else if (ColumnDiffers(field, column, keyFields.Contains(field.Name)))
                 {
                     _changes.AlterTables.Add(new SyntaxBuilder(QueryType.AlterTable, "ALTER TABLE " + table + " ALTER COLUMN " + SyntaxText.ColumnDefinition(field, false))
                     {
@@ -340,8 +343,8 @@ namespace Unique.Meta.DBTool
             }
         }
 
-        /// <summary>Type (by name, rowversion being timestamp), string or binary length, or nullability differ.</summary>
-        private static bool ColumnDiffers(FieldDefinition field, TableColumn column)
+        /// <summary>Type (by name, rowversion being timestamp), string or binary length, or nullability (but of a primary key column) differ.</summary>
+        private static bool ColumnDiffers(FieldDefinition field, TableColumn column, bool inPrimaryKey)
         {
             string sqlType = SyntaxText.SqlType(field);
             if (sqlType == "rowversion") return false;
@@ -352,7 +355,7 @@ namespace Unique.Meta.DBTool
                 int wanted = sqlType.Contains("(max)") ? -1 : field.MaxLength;
                 if (wanted != column.MaxLength) return true;
             }
-            return field.Required == column.IsNullable;
+            return !inPrimaryKey && field.Required == column.IsNullable;
         }
 
         /// <summary>Another type, a shorter length, or a column made required can lose or refuse rows.</summary>
