@@ -19,8 +19,8 @@ namespace Unique.DTO.Table.WorkOrderMain
     /// This is a basic data transfer object which is created based on the
     /// column definitions of the WorkOrderMain table or view.
     /// </summary>
-    [TableOrView("WorkOrderMain")]
-    [TableName("WorkOrderMain")]
+    [TableOrView("Work_Order_Main")]
+    [TableName("Work_Order_Main")]
     [PrimaryKey("Order_Number,SiteGUID")]
       [ExplicitColumns]
     [Serializable]

@@ -16,7 +16,7 @@ namespace Unique.DTO.Table.WorkOrderMain
 		/// SchemaName.TableOrViewName returns this value and uses it as the prefix for qualified
 		/// names. Renaming it changes every qualified column name at once.
 		/// </summary>
-		public const string TableOrViewName = "WorkOrderMain";
+		public const string TableOrViewName = "Work_Order_Main";
 		public const string FdGUID = "GUID";
 		public const string FdOrderNumber = "Order_Number";
 		public const string FdSiteGUID = "SiteGUID";
