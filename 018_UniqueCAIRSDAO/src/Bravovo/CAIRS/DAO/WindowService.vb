@@ -203,7 +203,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.WorkOrderMetrics"
 					Unique.WorkOrder.Metrics.DoMetrics(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.ManagePreventiveMaintenanceJobs"
-					Unique.Framework.PreventiveMaintenanceJob.Data.PreventiveMaintenanceJobCESProcessStandIn.ManageCESProcess(p_modelState, m_UserPrivs.CoreUser)
+					Unique.Framework.PreventiveMaintenanceJob.Data.StandardActions.ManageCESProcess(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.StandardReports"
 					Unique.Framework.StandardReports.Data.StandardActions.ManageCESProcess(p_modelState)
 				Case "WindowService.SyncAccountsWithCustomerCode"

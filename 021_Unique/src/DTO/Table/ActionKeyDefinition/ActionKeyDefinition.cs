@@ -8,7 +8,7 @@ namespace Unique.DTO.Table.ActionKeyDefinition
 {
     public class SchemaDef
 	{
-		public const string TableOrViewName = "ActionKeyDefinition";
+		public const string TableOrViewName = "System_Action_Key_Definition";
 		public const string FdGUID = "GUID";
 		public const string FdActionKey = "Action_Key";
 		public const string FdActionName = "Action_Name";
@@ -16,13 +16,13 @@ namespace Unique.DTO.Table.ActionKeyDefinition
 
 	public class SchemaName
 	{
-		public string TableOrViewName() { return "ActionKeyDefinition";}
+		public string TableOrViewName() { return "System_Action_Key_Definition";}
 		public string FnGUID(bool includeTableName = false) 
 		{
 		    string fieldName = "GUID";
 		    if (includeTableName)
 		    {
-		        fieldName = "ActionKeyDefinition" + "." + fieldName;
+		        fieldName = "System_Action_Key_Definition" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -31,7 +31,7 @@ namespace Unique.DTO.Table.ActionKeyDefinition
 		    string fieldName = "Action_Key";
 		    if (includeTableName)
 		    {
-		        fieldName = "ActionKeyDefinition" + "." + fieldName;
+		        fieldName = "System_Action_Key_Definition" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -40,7 +40,7 @@ namespace Unique.DTO.Table.ActionKeyDefinition
 		    string fieldName = "Action_Name";
 		    if (includeTableName)
 		    {
-		        fieldName = "ActionKeyDefinition" + "." + fieldName;
+		        fieldName = "System_Action_Key_Definition" + "." + fieldName;
 		    }
 		    return fieldName;
 		}
@@ -51,8 +51,8 @@ namespace Unique.DTO.Table.ActionKeyDefinition
 	/// rows to update or delete by this string.
 	/// </summary>
 	[Serializable]
-	[TableOrView("ActionKeyDefinition")]
-	[TableName("ActionKeyDefinition")]
+	[TableOrView("System_Action_Key_Definition")]
+	[TableName("System_Action_Key_Definition")]
 	[Unique.Lib.NPoco.PrimaryKey("Action_Key")]
 	[ExplicitColumns]
 	public class DTOBasic : IDTOBase, GUIDField

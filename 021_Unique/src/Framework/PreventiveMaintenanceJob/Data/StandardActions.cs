@@ -31,5 +31,16 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
                 manager.DoClear(p_modelState);
             }
         }
+
+        /// <summary>
+        /// Runs the preventive maintenance jobs that are due (see JobProcessManager).
+        /// </summary>
+        public static void ManageCESProcess(ModelState p_modelState, Unique.Framework.Security.Model.UserPrivileges p_userPrivileges)
+        {
+            using (JobProcessManager manager = new JobProcessManager())
+            {
+                manager.DoProcess(p_modelState, p_userPrivileges, System.DateTime.Now);
+            }
+        }
     }
 }
