@@ -11,8 +11,8 @@ Public Class BulkChangeProject
 
     Dim h As New DAOBaseHelper(New Common.Actions.BulkChangeProject(), "Bulk Change Project")
     Dim schema = New Common.Schema.BulkChangeProject
-    ' Lists default to sorting by project Number.
-    h.PrimarySortField = schema.Fn(Common.Schema.BulkChangeProject.Fields.Number, False)
+    ' Lists default to sorting by project Name.
+    h.PrimarySortField = schema.Fn(Common.Schema.BulkChangeProject.Fields.Name, False)
     h.SourceSchema = schema
     h.Displays.InsertUpdate = "BulkChangeProject.InsertUpdate"
     h.Displays.List = "BulkChangeProject.List"
@@ -55,7 +55,7 @@ Public Class BulkChangeProject
     Dim targetType As Framework.BulkChange.Definition.BulkChangeTargetType = CType(CInt(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.Target, False))), Framework.BulkChange.Definition.BulkChangeTargetType)
     ' The project's customized field data is stored as JSON text and must deserialize to
     ' BulkChangeProperties.
-    Dim bulkProperties As Framework.BulkChange.Model.BulkChangeProperties = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Framework.BulkChange.Model.BulkChangeProperties)(Utilities.StringManip.ObjectToCStr(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.ProjectFieldCustomizedData, False))))
+    Dim bulkProperties As Framework.BulkChange.Model.BulkChangeProperties = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Framework.BulkChange.Model.BulkChangeProperties)(Utilities.StringManip.ObjectToCStr(dr(schema.Fn(Common.Schema.BulkChangeProject.Fields.Properties, False))))
 
     Dim report = util.DoBulkChange(projectData, bulkProperties, opType, targetType)
     ' The report goes back through ReturnValue for the caller to show.

@@ -1,3 +1,4 @@
+extern alias NPocoPackage;
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -219,7 +220,7 @@ namespace Unique.Framework.BulkChange
         /// </summary>
         private void UpdateRecord(BulkChangeProperties blkChangeProps, BulkChangeDefinition blkDef, Dictionary<string, CompositeDictionary<Dictionary<string, object>, List<Dictionary<string, object>>>> dependencyLookup, Database db, RecordStatus recStatus, DataRow drSource, List<Dictionary<string, object>> findRecords, Unique.Framework.BulkChange.Definition.BulkChangeUtil blkChgUtil)
         { 
-            IDictionary<String, Object> updateRecord = new ExpandoObject();
+            IDictionary<String, Object> updateRecord = new NPocoPackage::NPoco.PocoExpando(); // NPoco 6 updates a dynamic record through its PocoExpando
             UpdateRecord_ResolveFields(blkChangeProps, blkDef, dependencyLookup, recStatus, drSource, updateRecord, blkChgUtil);
 
             if (recStatus.Status == RecordStatus.StatusType.FAIL)
@@ -437,6 +438,18 @@ namespace Unique.Framework.BulkChange
         /// null and DBNull map to "", so they compare equal to an empty string. Upper-casing uses
         /// the current culture.
         /// </summary>
+        /// <summary>
+        /// The first commit calls these with no rows or target, so an Add or Delete changes nothing and
+        /// its report stays empty (the details window offers no Add).
+        /// </summary>
+        private void DoBulkInsert()
+        {
+        }
+
+        private void DoBulkDelete()
+        {
+        }
+
         private string ToUpper(object v)
         {
             if (v == null || v == System.DBNull.Value)
