@@ -425,7 +425,7 @@ Public Class CALTETIXSetType : Inherits DAOBase
     Dim recordGuid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
 
     'Figure out the Set Type Guid
-    Dim setTypeAgent = DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.CALTETIXSetTypeOrUserAgent.DTOBasic).Single(recordGuid)
+    Dim setTypeAgent = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.CALTETIXSetTypeOrUserAgent.DTOBasic).Single(recordGuid)
     ' GetValueOrDefault maps a null SetTypeGUID to Guid.Empty, so a missing and an empty link
     ' both raise the message below.
     Dim setTypeGuid = setTypeAgent.SetTypeGUID.GetValueOrDefault
@@ -434,7 +434,7 @@ Public Class CALTETIXSetType : Inherits DAOBase
     End If
 
     'Then load the Image associated with that data
-    Dim image = DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.SetTypeImage.DTOBasic).Single(setTypeGuid, "SetTypeGUID")
+    Dim image = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of DTO.Table.SetTypeImage.DTOBasic).Single(setTypeGuid, "SetTypeGUID")
     p_modelState.HashTable("SetTypeImage") = image
   End Sub
 End Class

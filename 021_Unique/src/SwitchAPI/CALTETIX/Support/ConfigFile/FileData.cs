@@ -32,6 +32,9 @@ namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile
         public string Name { get; set; }
 
         public TableCollection Tables { get; } = new TableCollection();
+
+        /// <summary>The data sources (table_name.field_name) its entries read.</summary>
+        public TableCollection Fields { get; } = new TableCollection();
     }
 
     /// <summary>
