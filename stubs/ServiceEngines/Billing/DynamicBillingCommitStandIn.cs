@@ -1,7 +1,9 @@
 // Stand-in for the dynamic billing engine's period commit (018 BillingRunCommit: load the billing
-// settings and the period's billing data, then commit the funding of the run). No part holds the
-// engine (its models, loaders and CompleteBillingPeriod managers); these classes do no work: the
-// first step throws, so nothing is committed.
+// settings and the period's billing data, then commit the funding of the run).
+// Why it stays: the commit is part of the dynamic billing engine (DynamicBillingStandIns.cs), which no
+// part holds and the repository does not describe: only BillingPeriodRun.Commit_Date tells of it, not
+// what a commit changes. No client or metadata sends its key. The first step throws, so nothing is
+// committed.
 using System;
 using Unique.Utilities;
 

@@ -1,6 +1,9 @@
 // Stand-ins for the dynamic billing engine's entry points that 016/018 reach in a line: the billing
 // execution (ExecutionManager.CheckForAndRunBilling) and the CES bill delivery of dynamic bills
-// (CESDeliveryManager.RunProcess). No part holds either engine; these classes do no work.
+// (CESDeliveryManager.RunProcess).
+// Why they stay: the engine (imported calls, cost transfers, FB60/FV50 postings, funding, rollback) is a
+// whole subsystem that no part holds and the repository does not describe beyond its interfaces; its
+// delivery mails through the product's EmailManager. These classes do no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
 

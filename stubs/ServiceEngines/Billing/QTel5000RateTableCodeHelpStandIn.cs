@@ -1,6 +1,8 @@
 // Stand-in for the help list of the QTel 5000 call pricing engine: the codes of the rate tables in a
-// QTel rate data file and what each means. The engine and its rate data file format are not part of
-// this build (see QTel5000CallRecordPricing), so the list has no entries.
+// QTel rate data file and what each means (019 QTelCallDataRateMappingHelpControl).
+// Why it stays: it belongs to the QTel 5000 pricing engine (CallPricingStandIns.cs), whose rating rules
+// and rate codes appear nowhere in the repository (the help control's XAML is an empty grid in the
+// first commit too), so the list has no entries.
 using System.Collections.Generic;
 
 namespace Unique.Framework.CallRecord.QTelPricing

@@ -1,5 +1,7 @@
-// Stand-in for the ALI file transfer service process (sends the 911 ALI files to the carrier). No part
-// holds the engine; this class does no work.
+// Stand-in for the ALI file transfer service process (WindowService.AliFileTransfer: pushes the 911 ALI
+// files to a passthrough device, AliFileTransfer.Push_Port).
+// Why it stays: a device conversation; the device's access class is absent and the device can't be had.
+// This class does no work.
 using Unique.Utilities;
 
 namespace Unique.SwitchAPI.AliFileTransfer

@@ -1,5 +1,8 @@
-// Stand-in for the collect raw data service process (reads the raw records of each collect source). No
-// part holds the engine; this class does no work.
+// Stand-in for the collect raw data service process (WindowService.CollectRawData: reads the raw call
+// records of each collect source from its collector or switch, CollectSource.SwitchGUID,
+// CollectBlock.Remote_File_Path).
+// Why it stays: a device conversation; no file gives the source's protocol. (Raw files picked by hand
+// are stored by the real Collect.UploadManager.) This class does no work.
 using Unique.Utilities;
 
 namespace Unique.Framework.Collect

@@ -1,5 +1,7 @@
-// Stand-in for the custom report distribution service process (runs the scheduled custom reports and
-// sends them to their recipients). No part holds the engine; this class does no work.
+// Stand-in for the custom report distribution service process (WindowService.CustomReportDistribution,
+// triggered by 018 BillingRun: sends the billing run's reports to their recipients by e-mail).
+// Why it stays: part of the dynamic billing subsystem (DynamicBillingStandIns.cs): the reports come from
+// its engine, and no table holds a schedule or the recipients. This class does no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
 

@@ -1,5 +1,7 @@
-// Stand-in for the standard report service process (builds the scheduled standard reports and
-// distributes them). No part holds the engine; this class does no work.
+// Stand-in for the standard report service process (WindowService.StandardReports: builds the scheduled
+// standard reports and distributes them).
+// Why it stays: the repository holds only the schedule model; what each StandardReportType (a text label)
+// builds is written nowhere, so it cannot be worked out. This class does no work.
 using Unique.Utilities;
 
 namespace Unique.Framework.StandardReports.Data

@@ -1,5 +1,7 @@
-// Stand-in for the AS5300 switch sync engine (talks to the switch's admin services). No part holds the
-// engine; this class does no work.
+// Stand-in for the AS5300 switch sync engine (WindowService.AS5300SwitchSync: talks to the switch's admin
+// services).
+// Why it stays: a device conversation; only the SOAP proxy is in the repository and the switch can't be
+// had. This class does no work.
 using Unique.Utilities;
 
 namespace Unique.SwitchAPI.AS5300

@@ -1,5 +1,7 @@
-// Stand-in for the Avaya data sync engine (reads the stations from the Avaya switch and syncs the
-// standard set records). No part holds the engine; this class does no work.
+// Stand-in for the Avaya data sync engine (WindowService.AvayaDataSync: reads the stations from the Avaya
+// Communication Manager over SSH and syncs the standard set records).
+// Why it stays: a device conversation (AvayaSwitchInstance.Connect); the first commit holds empty classes
+// only and the switch can't be had. This class does no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
 

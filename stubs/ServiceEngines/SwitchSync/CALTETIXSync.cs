@@ -1,5 +1,7 @@
-// Stand-in for the CALTETIX switch sync engine (talks to the switch's API). No part holds the engine;
-// this class does no work.
+// Stand-in for the CALTETIX switch sync engine (WindowService.CALTETIXSwitchSync: talks to the switch's
+// APIv91 SOAP service).
+// Why it stays: a device conversation; only the sync interfaces are in the repository, the SOAP client
+// cannot be built and the switch can't be had. This class does no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
 

@@ -1,5 +1,7 @@
-// Stand-in for the Cisco registration sync engine (reads the phones' registration state from the Cisco
-// call manager). No part holds the engine; this class does no work.
+// Stand-in for the Cisco registration sync engine (WindowService.CiscoRegistrationSync: reads the phones'
+// registration state from the Cisco call manager's RIS service).
+// Why it stays: a device conversation; the RIS SOAP client cannot be built and the call manager can't be
+// had. This class does no work.
 using Unique.Utilities;
 
 namespace Unique.SwitchAPI.Cisco

@@ -1,5 +1,9 @@
-// Stand-in for the Cisco phone sync engine (reads the phones from the Cisco call manager through its
-// AXL service and syncs them with the CAIRS records). No part holds the engine; this class does no work.
+// Stand-in for the Cisco phone sync engine (WindowService.CiscoSwitchSync / CiscoChangesOnlySwitchSync:
+// reads the phones from the Cisco call manager through its AXL service and syncs them with the CAIRS
+// records).
+// Why it stays: a device conversation (ChangeManager -> AXLProxy); the first commit's parts
+// (CiscoSyncPhoneComparison.cs, ChangeManager.cs) wait on classes no part holds, and the call manager
+// can't be had. This class does no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
 

@@ -1,5 +1,7 @@
-// Stand-in for the legacy-to-standard record sync engine (copies the legacy set records into the
-// standard set records). No part holds the engine; this class does no work.
+// Stand-in for the legacy-to-standard record sync engine (WindowService.LegacyToStandardRecordSync:
+// copies the legacy set records into the standard set records).
+// Why it stays: the mapping from legacy sets to standard sets is written nowhere (013's Cisco repair that
+// would use it is left out, its converter absent), so it cannot be worked out. This class does no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
 
