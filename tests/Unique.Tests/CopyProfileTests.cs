@@ -24,7 +24,7 @@ namespace Unique.Tests
                 [SystemID] int NOT NULL, [MenuKey] nvarchar(100) NOT NULL, [Enabled] bit NOT NULL, [Visible] bit NOT NULL);
                 CREATE TABLE [ProfileActionAssoc] ([GUID] uniqueidentifier NOT NULL, [ProfileGUID] uniqueidentifier NOT NULL, [ActionKey] nvarchar(100) NOT NULL,
                 [Enabled] bit NOT NULL, [Visible] bit NOT NULL);
-                CREATE TABLE [ProfileWorkCenterAssoc] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [ProfileGUID] uniqueidentifier NOT NULL, [WorkCenterGUID] uniqueidentifier NOT NULL);
+                CREATE TABLE [Profile_Work_Center_Association] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [ProfileGUID] uniqueidentifier NOT NULL, [WorkCenterGUID] uniqueidentifier NOT NULL);
                 CREATE TABLE [ProfileAdministrator] ([AdministratorProfileGUID] uniqueidentifier NOT NULL, [ProfileGUID] uniqueidentifier NOT NULL);
                 CREATE TABLE [ProfileSwitchAssoc] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [ProfileGUID] uniqueidentifier NOT NULL, [SwitchGUID] uniqueidentifier NOT NULL,
                 [Grant_SMA_Permission] bit NOT NULL);

@@ -25,7 +25,7 @@ namespace Unique.DTO.Table.ProfileWorkCenterAssoc
 
         public String TableOrViewName()
         {
-            return "ProfileWorkCenterAssoc";
+            return "Profile_Work_Center_Association";
         }
 
         public String FnGUID(Boolean includeTableName = false)
@@ -62,7 +62,7 @@ namespace Unique.DTO.Table.ProfileWorkCenterAssoc
         /// Must equal TableOrViewName() above; the attributes use this constant and the interface
         /// uses the method.
         /// </summary>
-        public const String TableOrViewName = "ProfileWorkCenterAssoc";
+        public const String TableOrViewName = "Profile_Work_Center_Association";
         public const String FdGUID = "GUID";
         public const String FdProfileGUID = "ProfileGUID";
         public const String FdWorkCenterGUID = "WorkCenterGUID";

@@ -20,6 +20,7 @@ namespace Unique.Framework.Security.Data
         private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileSiteAssoc.DTOBasic> CmdLoadSites = NewRelatedLoad<Unique.DTO.Table.ProfileSiteAssoc.DTOBasic>();
         private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileOrgAssoc.DTOBasic> CmdLoadOrgs = NewRelatedLoad<Unique.DTO.Table.ProfileOrgAssoc.DTOBasic>();
         private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileSwitchAssoc.DTOBasic> CmdLoadSwitches = NewRelatedLoad<Unique.DTO.Table.ProfileSwitchAssoc.DTOBasic>();
+        private StandardLoadByRelatedGuid<Unique.DTO.Table.ProfileWorkCenterAssoc.DTOBasic> CmdLoadWorkCenters = NewRelatedLoad<Unique.DTO.Table.ProfileWorkCenterAssoc.DTOBasic>();
 
         private static StandardLoadByRelatedGuid<T> NewRelatedLoad<T>() where T : Unique.CoreBase.DTO.IDTOBase, new()
         {
@@ -34,6 +35,7 @@ namespace Unique.Framework.Security.Data
             userModel.ProfileAssoc.Clear();
             userModel.OrgAssoc.Clear();
             userModel.Switches.Clear();
+            userModel.WorkCenters.Clear();
 
             if (!dtoSubscriber.ProfileGUID.HasValue || dtoSubscriber.ProfileGUID.Value == Guid.Empty)
                 return;
@@ -71,6 +73,10 @@ namespace Unique.Framework.Security.Data
             foreach (var dtoSwitch in this.CmdLoadSwitches.LoadAll(profileGuid))
                 userModel.Switches.Add(dtoSwitch.SwitchGUID);
 
+            // The work centers whose orders the user may work (the order screens' work flow).
+            foreach (var dtoWorkCenter in this.CmdLoadWorkCenters.LoadAll(profileGuid))
+                userModel.WorkCenters.Add(dtoWorkCenter.WorkCenterGUID);
+
             userModel.ProfileAssoc.Add(profile);
         }
 
@@ -82,6 +88,8 @@ namespace Unique.Framework.Security.Data
             this.CmdLoadActions = null;
             ObjectHelper.DisposeExistingObject(this.CmdLoadMenus);
             this.CmdLoadMenus = null;
+            ObjectHelper.DisposeExistingObject(this.CmdLoadWorkCenters);
+            this.CmdLoadWorkCenters = null;
             ObjectHelper.DisposeExistingObject(this.CmdLoadSwitches);
             this.CmdLoadSwitches = null;
             ObjectHelper.DisposeExistingObject(this.CmdLoadSites);

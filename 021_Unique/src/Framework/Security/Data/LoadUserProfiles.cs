@@ -34,6 +34,7 @@ namespace Unique.Framework.Security.Data
             userModel.ProfileAssoc.Clear();
             userModel.OrgAssoc.Clear();
             userModel.Switches.Clear();
+            userModel.WorkCenters.Clear();
             if (userModel.UserGUID == Guid.Empty)
                 return;
 
