@@ -14,7 +14,7 @@ Public Class BulkChangeProjectTests
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
-                        "Building", "BuildingType", "BulkChangeProject")
+                        "Building", "BuildingType", "BulkChangeProject", "Terminal")
     End Sub
 
     <Fact>
@@ -47,6 +47,28 @@ Public Class BulkChangeProjectTests
         Assert.Equal(Unique.Framework.BulkChange.Model.RecordStatus.StatusType.FAIL, report.Records(1).Status)
         Assert.Equal("Paris", DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT City FROM Building WHERE Building_Name = 'Bldg 100'"))
         Assert.Equal(siteB, DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT SiteGUID FROM Building WHERE Building_Name = 'Bldg 100'"))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheFoundTerminalOnly()
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO Terminal (GUID, Terminal_Name, BuildingGUID) VALUES (NEWID(), 'T-1', NEWID()), (NEWID(), 'T-2', NEWID())")
+        Dim source As New DataTable
+        source.Columns.Add("Name")
+        source.Rows.Add("T-1")
+        Dim props As New Unique.Framework.BulkChange.Model.BulkChangeProperties
+        props.Association.FindFields("Terminal_Name") = "Name"
+        Dim project As New DataTable
+        project.Columns.Add("Target", GetType(Byte)) : project.Columns.Add("Operation", GetType(Byte)) : project.Columns.Add("Properties")
+        project.Rows.Add(CByte(Unique.Framework.BulkChange.Definition.BulkChangeTargetType.Terminal), CByte(Unique.Framework.BulkChange.Definition.OperationType.Delete), Newtonsoft.Json.JsonConvert.SerializeObject(props))
+        Dim ds As New DataSet : ds.Tables.Add(project)
+        Dim ms As New ModelState("BulkChangeProject.UPDATE.ExecuteBulkChange")
+        ms.HashTable("DataTable") = source
+        ms.HashTable("DataSet") = ds
+
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Assert.Equal("T-2", DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT Terminal_Name FROM Terminal"))
     End Sub
 
 End Class

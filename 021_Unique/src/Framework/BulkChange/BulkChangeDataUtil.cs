@@ -34,8 +34,8 @@ namespace Unique.Framework.BulkChange
         }
 
         /// <summary>
-        /// Only Modify fills the report. Add and Delete return it empty, and an unmatched operation
-        /// returns an empty report.
+        /// Modify and Delete fill the report. Add returns it empty (no form offers it), and an
+        /// unmatched operation returns an empty report.
         /// </summary>
         public BulkChangeReport DoBulkChange(DataTable dtSource, BulkChangeProperties blkChangeProps, OperationType operation, Unique.Framework.BulkChange.Definition.BulkChangeTargetType target)
         {
@@ -49,7 +49,7 @@ namespace Unique.Framework.BulkChange
                     DoBulkUpdate(dtSource, blkChangeProps, target, report);
                     break;
                 case OperationType.Delete:
-                    DoBulkDelete();
+                    DoBulkDelete(dtSource, blkChangeProps, target, report);
                     break;
             }
             return report;
@@ -439,15 +439,59 @@ namespace Unique.Framework.BulkChange
         /// the current culture.
         /// </summary>
         /// <summary>
-        /// The first commit calls these with no rows or target, so an Add or Delete changes nothing and
-        /// its report stays empty (the details window offers no Add).
+        /// The first commit calls this with no rows or target, so an Add changes nothing and its
+        /// report stays empty (the details window offers no Add).
         /// </summary>
         private void DoBulkInsert()
         {
         }
 
-        private void DoBulkDelete()
+        /// <summary>
+        /// Deletes the records each source row finds through the find fields, as DoBulkUpdate finds
+        /// the records it updates: one record, or all of them with AllowMultiRecordUpdate.
+        /// </summary>
+        private void DoBulkDelete(DataTable dtSource, BulkChangeProperties blkChangeProps, Unique.Framework.BulkChange.Definition.BulkChangeTargetType target, BulkChangeReport report)
         {
+            BulkChangeDefinition blkDef = new BulkChangeUtil().BulkChangeDefinition[target];
+            var query = string.IsNullOrEmpty(blkDef.FindQuery) ? "select * from " + blkDef.Table : blkDef.FindQuery;
+            var caseSensitiveMsg = blkChangeProps.Process.CaseSensitive ? "case sensitive" : "not case sensitive";
+            var findRecordDict = GetFindRecordDict(blkChangeProps, query);
+            using (var db = NPocoHelper.GetDefaultDatabase(true))
+            {
+                for (var i = 0; i < dtSource.Rows.Count; i++)
+                {
+                    var recStatus = new RecordStatus { RowIndex = i, Status = RecordStatus.StatusType.PASS };
+                    report.Records.Add(recStatus);
+                    Dictionary<string, object> searchKey;
+                    string searchQueryMsg;
+                    GetSearchKey(blkChangeProps, dtSource.Rows[i], out searchKey, out searchQueryMsg);
+                    List<Dictionary<string, object>> findRecords;
+                    if (!findRecordDict.TryGetValue(searchKey, out findRecords))
+                    {
+                        SetRecordStatus_RecordNotFound(blkDef, query, caseSensitiveMsg, "Search the existing records and determine why the lookup failed", recStatus, searchQueryMsg);
+                        continue;
+                    }
+                    if (!blkChangeProps.Process.AllowMultiRecordUpdate && findRecords.Count > 1)
+                    {
+                        SetRecordStatus_FoundMoreThanOneRecord(blkDef, query, caseSensitiveMsg, "Narrow the search criteria or allow more than 1 record per search criteria", recStatus, searchQueryMsg, findRecords);
+                        continue;
+                    }
+                    int passCnt = 0, failCnt = 0;
+                    foreach (var findRec in findRecords)
+                    {
+                        try
+                        {
+                            passCnt += db.Execute("DELETE FROM " + blkDef.Table + " WHERE " + blkDef.GUID + " = @0", findRec[blkDef.GUID]);
+                        }
+                        catch (Exception ex)
+                        {
+                            recStatus.Messages.Add(new StatusMessage { Message = ex.Message, DetailedMessage = ex.ToString() });
+                            failCnt++;
+                        }
+                    }
+                    UpdateRecord_SetRecordStatus(recStatus, passCnt, failCnt);
+                }
+            }
         }
 
         private string ToUpper(object v)
