@@ -40,10 +40,10 @@ Public Class AssignedInventoryReportFuture
         strCurrent_No_de_têteledocuments = AssignedInventoryFutureSummary.Fields.CurrentNo_of_Printer_Document_Copiers.ToString
         strTotal_AA_Charges = AssignedInventoryFutureSummary.Fields.Total_AA_Charges.ToString
         strTotal_Charges = AssignedInventoryFutureSummary.Fields.Total_Charges.ToString
-        Return groupByFields & If(groupByFields = String.Empty, String.Empty, ",") & " COUNT(" & assignedInv.Fn(AssignedInvReport.Fields.AssetName) & ") AS " & strCurrent_Équipement &
+        Return groupByFields & If(groupByFields = String.Empty, String.Empty, ",") & " COUNT(" & assignedInv.Fn(AssignedInvReport.Fields.Equipment_Name) & ") AS " & strCurrent_Équipement &
                ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.FullPages) & ") AS " & strCurrent_No_de_têteledocuments &
                 ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.NonCountablePages) & ") AS " & strTotal_AA_Charges &
-                 ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.AssetMonthlyTotalCharge) & ") AS " & strTotal_Charges
+                 ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.Recurring_Cost) & ") AS " & strTotal_Charges
     End Function
 
     ''' <summary>

@@ -202,7 +202,7 @@ Public Class BillingAccount
         'to avoid tracking changes in view since we're using the fields of the view
         Dim displayList As New Common.Display.Keys.WorkOrderReport.DisplayList
         'it is depending on the WorkOrderListView
-        m_settings.ParentGuidFieldName = displayList.SchemaRef.Fn(Common.Schema.View.WorkOrderListView.Fields.BillingAccountGUID, False)
+        m_settings.ParentGuidFieldName = displayList.SchemaRef.Fn(Common.Schema.View.WorkOrderListView.Fields.AccountGUID, False)
 
         'Note:The p_modelstate is from display so it automatically filtered tasks/orders/trouble 
         'based on client code and the guid of the billing account
@@ -290,7 +290,7 @@ Public Class BillingAccount
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
                 Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.Bill_To_Date, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
-                Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.ChargeAmount, False)
+                Case BHOTeq.Fn(BilledHistoryOnetimeEquipmentByExtDate.Fields.One_Time_Charge, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.Currency
             End Select
         Next
@@ -328,8 +328,8 @@ Public Class BillingAccount
 
     Private Function FindCreatedDateFromUserActivity(ByVal bacGUID As Guid) As String
         Dim activityView As New Schema.View.UserActivityLogRecordList
-        Dim billingAccountGUIDField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.UserActivity_RecordGuid)
-        Dim operationField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.UserActivity_Operation)
+        Dim billingAccountGUIDField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.RelatedGUID)
+        Dim operationField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.Action_Key)
         Dim activityDateField As String = activityView.Fn(Schema.View.UserActivityLogRecordList.Fields.Activity_Date)
         Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
 
@@ -417,7 +417,7 @@ Public Class BillingAccount
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
                 Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Bill_To_Date, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.ShortDate
-                Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.ChargeAmount, False)
+                Case BHRecureq.Fn(BilledHistoryRecurEquipmentByExtDate.Fields.Recurring_Charge, False)
                     Common.Display.Properties.ColumnDataFormat(column) = DataFormat.Currency
             End Select
         Next
@@ -466,7 +466,7 @@ Public Class BillingAccount
         Dim paymentStatusView As New Schema.View.BillingAccountPaymentStatus
         Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
 
-        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.BillingAccountFunding_CheckStatus), "=", DTO.Table.BillingAccountFunding.CheckStatus.IRS_Execute_on_File, DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+        searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.Check_Status), "=", DTO.Table.BillingAccountFunding.CheckStatus.Bad, DbType.Byte, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
         ' Results are ordered by account number.
         DoList(p_modelState, searchGroup, "BillingAccount.List.ByBadPayment", " ORDER BY " & paymentStatusView.Fn(View.BillingAccountPaymentStatus.Fields.Account_Number), Nothing)
@@ -493,9 +493,9 @@ Public Class BillingAccount
         Dim comBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         Dim Billed_History As New Common.Schema.BilledHistory
         comBuilder.AddRawSQLText("SELECT ")
-        comBuilder.AddRawSQLText(Billed_History.Fn(Common.Schema.BilledHistory.Fields.BillingStartDate, False))
+        comBuilder.AddRawSQLText(Billed_History.Fn(Common.Schema.BilledHistory.Fields.Bill_From_Date, False))
         comBuilder.AddCommaToSQLText()
-        comBuilder.AddRawSQLText(Billed_History.Fn(Common.Schema.BilledHistory.Fields.BillingEndDate, False))
+        comBuilder.AddRawSQLText(Billed_History.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date, False))
         comBuilder.AddRawSQLText(" FROM ")
         comBuilder.AddRawSQLText(Billed_History.TableName)
         comBuilder.AddRawSQLText(" WHERE ")
@@ -506,8 +506,8 @@ Public Class BillingAccount
         ' The two dates are added only when the billed history row exists. Hashtable.Add
         ' throws if either key is already present.
         If ADOMod.IsDatasetWithRows(BillingPeriodsDs) Then
-            p_modelState.HashTable.Add("BillingStartDate", BillingPeriodsDs.Tables(0).Rows(0).Item(Billed_History.Fn(Common.Schema.BilledHistory.Fields.BillingStartDate, False)))
-            p_modelState.HashTable.Add("BillingEndDate", BillingPeriodsDs.Tables(0).Rows(0).Item(Billed_History.Fn(Common.Schema.BilledHistory.Fields.BillingEndDate, False)))
+            p_modelState.HashTable.Add("BillingStartDate", BillingPeriodsDs.Tables(0).Rows(0).Item(Billed_History.Fn(Common.Schema.BilledHistory.Fields.Bill_From_Date, False)))
+            p_modelState.HashTable.Add("BillingEndDate", BillingPeriodsDs.Tables(0).Rows(0).Item(Billed_History.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date, False)))
         End If
     End Sub
 
@@ -525,7 +525,7 @@ Public Class BillingAccount
         comBuilder.AddRawSQLText(") AND (")
         Dim subcomBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         subcomBuilder.AddRawSQLText("(SELECT MAX(")
-        subcomBuilder.AddRawSQLText(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.BillingEndDate, False))
+        subcomBuilder.AddRawSQLText(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date, False))
         subcomBuilder.AddRawSQLText(") AS Expr1")
         subcomBuilder.AddRawSQLText(" FROM ")
         subcomBuilder.AddRawSQLText(billedHistorySchema.TableName)
@@ -537,7 +537,7 @@ Public Class BillingAccount
         ' therefore relies on using the same parameter name as the outer filter on the same
         ' field and value.
         Dim dbcom As DbCommand = subcomBuilder.BuildDbCommand(True)
-        comBuilder.AddRawSQLText(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.BillingEndDate, False) & " = ")
+        comBuilder.AddRawSQLText(billedHistorySchema.Fn(Common.Schema.BilledHistory.Fields.Bill_To_Date, False) & " = ")
         comBuilder.AddRawSQLText(dbcom.CommandText)
         comBuilder.AddRawSQLText(")")
         Dim dbcom1 As DbCommand = comBuilder.BuildDbCommand(True)
@@ -642,9 +642,7 @@ Public Class BillingAccount
             consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Account_Number, False) & ", " &
             consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.OrgGUID, False) & ", " &
             consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Organization_Name, False) & ", " &
-            billAcctColName & ", " &
-            consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Account_GUID, False) & ", " &
-            consolidatedListView.Fn(View.BaseAccountConsolidation.Fields.Organization_OrganizationCode, False)
+            billAcctColName
 
         Dim tableConsolidatedList = MyBase.DoSelectWithoutDisplay(consolidatedListView.ViewName, searchItem, True, Nothing, 0, columnNames, Nothing, False)
 
@@ -759,9 +757,9 @@ Public Class BillingAccount
                     Dim OfficialAccount As Integer = IsItDBNull.GetInteger(row(Schema.BillingAccount.Fields.Account_Type.ToString))
                     Dim tmpAccountNumber As String
                     If OfficialAccount = 1 Then
-                        tmpAccountNumber = Framework.AutoNumber.Data.StandardActions.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.BillingAccount_Official)
+                        tmpAccountNumber = Framework.AutoNumber.Data.StandardActions.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.Official_Account)
                     Else
-                        tmpAccountNumber = Framework.AutoNumber.Data.StandardActions.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.BillingAccount_Unofficial)
+                        tmpAccountNumber = Framework.AutoNumber.Data.StandardActions.GenerateNumber(Unique.DTO.Table.AutoNumberSchema.Component.UnOfficial_Account)
                     End If
                     row(Schema.BillingAccount.Fields.Account_Number.ToString) = tmpAccountNumber
                 End If
@@ -991,10 +989,10 @@ Public Class BillingAccount
         If accountType = Common.Schema.BillingAccount.Account_Type.Unofficial Then
             ' includes question and site info
             Dim sch2 As New Common.Schema.View.AccountBalanceUnofficialComplete
-            MyBase.DoSelectWithoutDisplay(p_modelState, sch2, sch2.Fn(View.AccountDaysPastDue.Fields.SchoolName, False), False, Nothing, 1, "*", Nothing, False)
+            MyBase.DoSelectWithoutDisplay(p_modelState, sch2, sch2.Fn(View.AccountDaysPastDue.Fields.GUID, False), False, Nothing, 1, "*", Nothing, False)
         ElseIf accountType = Common.Schema.BillingAccount.Account_Type.Official Then
             Dim sch2 As New Common.Schema.View.AccountBalanceOfficialComplete
-            MyBase.DoSelectWithoutDisplay(p_modelState, sch2, sch2.Fn(View.AccountDaysPastDue.Fields.SchoolName, False), False, Nothing, 1, "*", Nothing, False)
+            MyBase.DoSelectWithoutDisplay(p_modelState, sch2, sch2.Fn(View.AccountDaysPastDue.Fields.GUID, False), False, Nothing, 1, "*", Nothing, False)
         End If
 
         ' Ordered by the first step's execution date and limited to one row, so only the

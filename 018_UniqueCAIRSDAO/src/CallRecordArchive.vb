@@ -56,7 +56,7 @@ Public Class CallRecordArchive
     Private Sub Do_InsertBegin(ByVal p_modelState As Utilities.ModelState)
         Dim builder As New DisplayBuilderHelper
         Dim errorList As ArrayList = Nothing
-        Dim newDS As DataSet = builder.BuildDisplaySchemaByUserPrivileges(p_modelState, "CallRecordArchive.InsertUpdate", m_CallRecordArchivePrivs, errorList)
+        Dim newDS As DataSet = builder.BuildDisplaySchemaByUserPrivileges(p_modelState, "CallRecordArchive.InsertUpdate", m_CallRecordArchivePrivs)
         p_modelState.HashTable.Item("DataSet") = newDS
     End Sub
     Private Sub Do_Delete(ByVal p_modelState As Utilities.ModelState)
@@ -78,7 +78,7 @@ Public Class CallRecordArchive
 
         Dim callRecord As New Schema.CallRecordArchive
 
-        Dim fldcallDate As String = Schema.View.CallRecordList.Fields.[CallDate].ToString
+        Dim fldcallDate As String = Schema.View.CallRecordList.Fields.[Call_Date].ToString
         Dim fldcallType As String = Schema.View.CallRecordList.Fields.[CallReasonGuid].ToString
         '----
         Dim DAO As New DAOHelper(Nothing, Nothing, Nothing)
@@ -149,7 +149,7 @@ Public Class CallRecordArchive
         Dim callRecord As New Schema.CallRecordArchive
         Dim TblName As String = callRecord.TableName
 
-        Dim fldcallDate As String = DirectCast(callRecord, Schema.CallRecord).Fn(Schema.CallRecord.Fields.[CallDate], False)
+        Dim fldcallDate As String = DirectCast(callRecord, Schema.CallRecord).Fn(Schema.CallRecord.Fields.[Call_Date], False)
         Dim fldcallType As String = DirectCast(callRecord, Schema.CallRecord).Fn(Schema.CallRecord.Fields.[CallReasonGuid], False)
 
         Dim DAO As New DAOHelper(Nothing, Nothing, Nothing)
@@ -229,7 +229,7 @@ Public Class CallRecordArchive
         Dim isParent As Boolean = CType(p_modelState.HashTable.Item("IsParent"), Boolean)
         Dim whereClause As String = CType(p_modelState.HashTable.Item("WhereClause"), String)
         Dim distinctFldName As String = CType(p_modelState.HashTable.Item("DistinctFldName"), String)
-        Dim fldCallDate As String = Schema.View.CallRecordArchiveList.Fields.[CallDate].ToString
+        Dim fldCallDate As String = Schema.View.CallRecordArchiveList.Fields.[Call_Date].ToString
 
         '--if it is request from parent-grid
         Dim pkFld As String
@@ -280,7 +280,7 @@ Public Class CallRecordArchive
         Dim builder As New DAOHelper.DAOCommandBuilder(DAO)
         Dim dbCmd As System.Data.Common.DbCommand
         Dim fldCallType As String = Schema.View.CallRecordArchiveList.Fields.[CallReasonGuid].ToString
-        Dim fldCallDate As String = Schema.View.CallRecordArchiveList.Fields.[CallDate].ToString
+        Dim fldCallDate As String = Schema.View.CallRecordArchiveList.Fields.[Call_Date].ToString
         Dim isParent As Boolean = CType(p_modelState.HashTable.Item("IsParent"), Boolean)
         Dim whereClause As String = CType(p_modelState.HashTable.Item("WhereClause"), String)
         Dim distinctFldName As String = CType(p_modelState.HashTable.Item("DistinctFldName"), String)

@@ -196,7 +196,7 @@ Public Class CallRecordList
         oBuilder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schCallRecord.ViewName, _
                            schCallRecord.Fn(View.CallRecordList.Fields.BilledHistoryGUID, False), _
                            schBilledHistory.TableName, _
-                           schBilledHistory.Fn(Schema.BilledHistory.Fields.ID, False), _
+                           schBilledHistory.Fn(Schema.BilledHistory.Fields.GUID, False), _
                            True, _
                            Nothing, _
                            False))

@@ -354,7 +354,7 @@ Public Class Organization
 
         Dim orgDropdowns As New DropDowns(ds, sch.TableName, m_UserPrivs, p_modelState)
 
-        orgDropdowns.BuildDropDown(m_settings.Displays.InsertUpdate, sch, , , p_modelState, , False)
+        orgDropdowns.BuildDropDown(m_settings.Displays.InsertUpdate, sch, Nothing, Nothing, p_modelState, , False)
 
 
     End Sub
@@ -1232,7 +1232,7 @@ Public Class Organization
             ' query. Parameter 1 keeps CallOnly listings out of the directory.
             daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.SetGUID), "=", Guid.NewGuid, DbType.Guid)
             daoCmdNumbersBuilder.AddRawSQLText(" AND ")
-            daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.DirectoryPublish), "<>", DirectoryLine.Publish_Options.CallOnly, DbType.Byte)
+            daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.DirectoryPublish), "<>", Schema.DirectoryLine.Publish_Options.CallOnly, DbType.Byte)
 
             daoCmdNumbersBuilder.AddRawSQLText(" ORDER BY ")
             daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.NumberType))

@@ -84,7 +84,7 @@ Public Class TollTicketConference
   ''' missing. ConferenceTime, ConferenceBroke and ResponseTime are set to show date and time.
   ''' </summary>
   Private Sub SetConferenceFieldFormatting(ByVal p_modelState As Utilities.ModelState)
-    Dim datDS As DataSet = p_modelState.HashTable.Item(Utilities.ModelState.DefaultDataSetKey)
+    Dim datDS As DataSet = p_modelState.HashTable.Item(Utilities.ModelState.Key_DataSet)
     Dim datCCR As DataTable = datDS.Tables(0)
 
     With datCCR
@@ -100,7 +100,7 @@ Public Class TollTicketConference
   ''' </summary>
   Private Sub SetPropertiesOnColumnsForInsertBegin(ByVal p_modelState As Utilities.ModelState)
     Dim datConferenceCall As New Schema.ConferenceCallTicketDetail
-    Dim datDS As DataSet = p_modelState.HashTable.Item(Utilities.ModelState.DefaultDataSetKey)
+    Dim datDS As DataSet = p_modelState.HashTable.Item(Utilities.ModelState.Key_DataSet)
 
     'Do not show Direct or Forwarding Call Indicator on the insert, only on update.
     Display.Properties.ColumnVisible(datDS.Tables(datConferenceCall.TableName).Columns(datConferenceCall.Fn(Schema.ConferenceCallTicketDetail.Fields.CallIndicator)), True) = False

@@ -90,8 +90,8 @@ Public Class TollTicketMain
         DoList(p_modelState, m_actionClass.DisplayListReminder, True)
 
         Dim ds As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
-        Dim startDateColumnName As String = m_actionClass.DisplayListReminder.SchemaRef.Fn(Schema.View.TollTicketsActiveAndReminder.Fields.Start)
-        Dim endDateColumnname As String = m_actionClass.DisplayListReminder.SchemaRef.Fn(Schema.View.TollTicketsActiveAndReminder.Fields.End)
+        Dim startDateColumnName As String = m_actionClass.DisplayListReminder.SchemaRef.Fn(Schema.View.TollTicketsActiveAndReminder.Fields.Opening_Date_Time)
+        Dim endDateColumnname As String = m_actionClass.DisplayListReminder.SchemaRef.Fn(Schema.View.TollTicketsActiveAndReminder.Fields.Closing_Date_time)
         Common.Display.Properties.SetColumnToDateAndTime(startDateColumnName, ds.Tables(0))
         Common.Display.Properties.SetColumnToDateAndTime(endDateColumnname, ds.Tables(0))
 
@@ -225,7 +225,7 @@ Public Class TollTicketMain
         Using helper As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
 
             ' COUNT of a column skips rows where that column is null.
-            Dim numRows As Integer = ConvHelper.TryInteger(Me.ExecuteScalarBySearch(helper, schNotif.TableName, "COUNT(" & schNotif.Fn(Schema.ConferenceCallTicketDetail.Fields.TollTicketSinlgeGuid, False) & ")", grpNotif, False, False), 0)
+            Dim numRows As Integer = ConvHelper.TryInteger(Me.ExecuteScalarBySearch(helper, schNotif.TableName, "COUNT(" & schNotif.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False) & ")", grpNotif, False, False), 0)
             p_modelState.HashTable("ReturnValue") = numRows
 
         End Using
@@ -239,8 +239,8 @@ Public Class TollTicketMain
     Private Function DoMyTollTicket_GetStandardSearch(schWorkOrderView As Schema.ConferenceCallTicketDetail) As Group
 
         Dim results As New Group(Search.SearchOperator.[AND])
-        results.AddItemToSearch(New Item(schWorkOrderView.Fn(Schema.ConferenceCallTicketDetail.Fields.OpenDateTime, False), ">=", Now, DbType.Date))
-        results.AddItemToSearch(New Item(schWorkOrderView.Fn(Schema.ConferenceCallTicketDetail.Fields.OpenDateTime, False), "<=", DateAdd(DateInterval.Minute, 15, Now), DbType.Date))
+        results.AddItemToSearch(New Item(schWorkOrderView.Fn(Schema.ConferenceCallTicketDetail.Fields.Scheduled_Date_Time, False), ">=", Now, DbType.Date))
+        results.AddItemToSearch(New Item(schWorkOrderView.Fn(Schema.ConferenceCallTicketDetail.Fields.Scheduled_Date_Time, False), "<=", DateAdd(DateInterval.Minute, 15, Now), DbType.Date))
 
         Return results
 
@@ -276,7 +276,7 @@ Public Class TollTicketMain
         Dim tblTollDetail As New DataTable
         ' Types other than Single and Conference have no detail row to remove.
         Select Case tollType
-            Case DTO.Table.TollTicketMain.Type.Single
+            Case DTO.Table.TollTicketMain.Type.SingleCall
 
                 Dim schTollSingle As New Schema.TollTicketDetail
                 searchItem = New Item(schTollSingle.Fn(Schema.TollTicketDetail.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
@@ -291,7 +291,7 @@ Public Class TollTicketMain
                     actTollSingle.DoDelete_FromOtherDAOClass(callData)
                 End If
 
-            Case DTO.Table.TollTicketMain.Type.Conference
+            Case DTO.Table.TollTicketMain.Type.ConferenceCall
 
                 Dim schTollConference As New Schema.ConferenceCallTicketDetail
                 searchItem = New Item(schTollConference.Fn(Schema.ConferenceCallTicketDetail.Fields.TTMainGUID, False), "=", mainGuid, DbType.Guid)
@@ -407,7 +407,7 @@ Public Class TollTicketMain
                 ' other flag value stays as it is.
                 If (keepHoldExpired = String.Empty OrElse keepHoldExpired.ToUpper = "TRUE") AndAlso isTcoVip = False Then
                     ' The control number master row must exist. Status is stored as a Byte.
-                    tblControlNumberMaster.Rows(0).Item(schControlMaster.Fn(Schema.TollTicketControlNumbers.Fields.StatusCode, False)) = CType(Schema.TollTicketControlNumbers.Status.Available, Byte)
+                    tblControlNumberMaster.Rows(0).Item(schControlMaster.Fn(Schema.TollTicketControlNumbers.Fields.Status, False)) = CType(DTO.Table.TollTicketControlNumbers.Status.Available, Byte)
                     MyBase.DoUpdateWithoutDisplay(tblControlNumberMaster)
                 ElseIf isTcoVip = True Then
                     tblControlNumberMaster.Rows(0).Delete()

@@ -276,7 +276,7 @@ Namespace ExportBase
             End Set
         End Property
 
-        Public Sub New(ByVal p_reportCaption As String, ByVal p_exportSetting As ExportOption)
+        Public Sub New(ByVal p_reportCaption As String, Optional ByVal p_exportSetting As ExportOption = ExportOption.None)
             m_reportCaption = p_reportCaption
             m_exportSetting = p_exportSetting
         End Sub

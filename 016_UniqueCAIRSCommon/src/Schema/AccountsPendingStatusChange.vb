@@ -18,6 +18,8 @@ Namespace Schema
                 [Pending_Status]
                 [Pending_Date_Requested]
                 [Pending_Status_Change_Type]
+                ' The date the pending change's first step runs: the date it was requested for (018 BillingAccount orders by it).
+                [FirstStepExecDate]
             End Enum
 
             Public ReadOnly Property FnAdditional(ByVal whichField As AdditionalFields, Optional ByVal includeViewName As Boolean = False) As String
@@ -103,6 +105,7 @@ Namespace Schema
                 m_DbFields.Add(adASM(AccountStatusManagement.Fields.Status), AdditionalFields.Pending_Status.ToString)
                 m_DbFields.Add(adASM(AccountStatusManagement.Fields.Date_Requested), AdditionalFields.Pending_Date_Requested.ToString)
                 m_DbFields.Add(adASC(AccountStatusChangeType.Fields.Status_Change_Type), AdditionalFields.Pending_Status_Change_Type.ToString)
+                m_DbFields.Add(New DBField(adASM.TableName, adASM.Fn(AccountStatusManagement.Fields.Date_Requested), AdditionalFields.FirstStepExecDate.ToString, GetType(Date)))
 
                 Return m_DbFields
             End Function

@@ -130,6 +130,21 @@ Partial Public Class BilledHistory
         m_DbFields.Add(New DBField(TableName, Fields.RecurringChargesTax.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the tax on this bill's recurring charges."))
         m_DbFields.Add(New DBField(TableName, Fields.OneTimeNotPaid.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the one-time charges not yet paid."))
         m_DbFields.Add(New DBField(TableName, Fields.RecurringNotPaid.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the recurring charges not yet paid."))
+        m_DbFields.Add(New DBField(TableName, Fields.BasicRateCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the basic rate charge of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.BasicRateEndUserCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the part of the basic rate charged to the end user of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.BasicRateLessEndUserCharge.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the basic rate less the end user's part of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.BasicChargePartial.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the partial-period basic charge of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.DetailCredits.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the detail credits of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.CreditPercentage.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the credit percentage of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalExpressAudit.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the express audit total of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalCostIncreaseInDispute.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the cost increase in dispute of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalCostAdjustedToApplyToBill.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the cost adjusted to apply to the bill of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalCostOfNoBill.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the cost not billed of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalCostAdjustedNotToApplyToBill.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the cost adjusted not to apply to the bill of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.TotalCostReverseAdjustment.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the reversed adjustments of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.NetAccountPlanCost.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the net account plan cost of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.NetAccountLoadCost.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the net account load cost of this bill."))
+        m_DbFields.Add(New DBField(TableName, Fields.NetApplicationCost.ToString, False, GetType(Decimal), 0, DbFieldDefault.MaintainOnRefresh, , , , "This is the net application cost of this bill."))
 
         Return m_DbFields
     End Function
@@ -284,6 +299,22 @@ Partial Public Class BilledHistory
         RecurringChargesTax
         OneTimeNotPaid
         RecurringNotPaid
+        ' Bill amounts the unofficial bill summaries of 018 (UnofficialBillSummaryByNumber/BySubscriber) sum.
+        BasicRateCharge
+        BasicRateEndUserCharge
+        BasicRateLessEndUserCharge
+        BasicChargePartial
+        DetailCredits
+        CreditPercentage
+        TotalExpressAudit
+        TotalCostIncreaseInDispute
+        TotalCostAdjustedToApplyToBill
+        TotalCostOfNoBill
+        TotalCostAdjustedNotToApplyToBill
+        TotalCostReverseAdjustment
+        NetAccountPlanCost
+        NetAccountLoadCost
+        NetApplicationCost
     End Enum
 
 

@@ -98,6 +98,13 @@ Partial Public Class View
             ' calls, so inserting a field shifts every later position.
             afields.Add(BilledInventoryDetailSchema.EquipmentServiceBilledOneTime.DBFieldItem(EquipmentServiceBilledOneTime.Fields.Is_Automatic_Adjustment), Fields.Is_Automatic_Adjustment.ToString)
             afields.Add(BilledInventoryDetailSchema.EquipmentServiceBilledOneTime.DBFieldItem(EquipmentServiceBilledOneTime.Fields.Is_Charge_Reimbursable), Fields.Is_Charge_Reimbursable.ToString)
+            ' The charge totals of a one-time charge row: it is all usage (its one-time charge), and
+            ' it holds no fixed monthly, credit or recurring amount, as with the recurring columns above.
+            afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.BasicFixedMRC.ToString, GetType(Decimal)))
+            afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.CustomFixedMRC.ToString, GetType(Decimal)))
+            afields.Add(BilledInventoryDetailSchema.EquipmentServiceBilledOneTime.DBFieldItem(EquipmentServiceBilledOneTime.Fields.One_Time_Charge), Fields.UsageTotal.ToString)
+            afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.Credits.ToString, GetType(Decimal)))
+            afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.RCAmount.ToString, GetType(Decimal)))
 
             Return afields
 

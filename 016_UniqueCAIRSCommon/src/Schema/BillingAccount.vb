@@ -69,6 +69,8 @@ Namespace Schema
             NonBillableWorkDate
             VacationDate
             DirectSupportDate
+            ' The account's building, set by 018 BillingAccount's address update (BillingAccount.UPDATE of the building).
+            Building
         End Enum
 
         Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
@@ -228,6 +230,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.NonBillableWorkDate.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the account is used for non-billable work."))
             m_DbFields.Add(New DBField(TableName, Fields.VacationDate.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the account is used for vacation time."))
             m_DbFields.Add(New DBField(TableName, Fields.DirectSupportDate.ToString, False, GetType(Boolean), p_fieldDescription:="Whether the account is used for direct support."))
+            m_DbFields.Add(New DBField(TableName, Fields.Building.ToString, False, GetType(Guid), 0, DbFieldDefault.notThisTypeWhenAddOrEdit, Schema.Building.GUIDRelationship(False), , , "The building of this account."))
             Return m_DbFields
         End Function
 

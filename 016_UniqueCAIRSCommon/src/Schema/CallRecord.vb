@@ -185,6 +185,12 @@ Partial Public Class CallRecord
             GetType(System.Guid),,,,,, "Relates to the billing run that this call record is billed in when using Dynamic Billing."))
         m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CustomerCodeGUID.ToString, False,
             GetType(System.Guid),,,,,, "Relates to the customer code that is associated with the Number in the Billed Assignment record."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CallReasonGuid.ToString, False,
+            GetType(System.Guid),,,,,, "Identifies the reason of the call, by which calls are archived."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.Attempts.ToString, False, GetType(Integer),,,,,, "The number of attempts of the call."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.CallSeq.ToString, False, GetType(Integer),,,,,, "The sequence number of the call among calls of the same time."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.ModeName.ToString, False, GetType(String), 50,,,,, "The name of the mode of the call."))
+        m_DbFields.Add(New Unique.Utilities.DBField(Me.TableName, Fields.DurationGeneratesAction.ToString, False, GetType(Integer),,,,,, "The duration of the call, in seconds, that generates an action."))
 
         Return m_DbFields
     End Function
@@ -532,6 +538,13 @@ Partial Public Class CallRecord
         CallDurationFormatted
         ''' <summary>Names the CallRecordList column (the bill's Billed_Date) the 018 call export sorts on.</summary>
         CallBilledDate
+        ''' <summary>The reason of the call, by which 018 CallRecordArchive counts, archives and deletes calls (its CallTypeArray).</summary>
+        CallReasonGuid
+        ''' <summary>The attempts, sequence, mode and action-generating duration of a call, which 018 ArchivedCalls lists and sums.</summary>
+        Attempts
+        CallSeq
+        ModeName
+        DurationGeneratesAction
     End Enum
 End Class
 End Namespace

@@ -62,6 +62,11 @@ Namespace Schema
                 m_DbFields.Add(cr(CallRecord.Fields.Date_Called), CallRecordArchiveList.Fields.Date_Called.ToString)
                 ' This is the only column taken from BilledHistory.
                 m_DbFields.Add(bh(BilledHistory.Fields.Bill_To_Date), CallRecordArchiveList.Fields.Bill_To_Date.ToString)
+                m_DbFields.Add(cr(CallRecord.Fields.CallReasonGuid), CallRecordArchiveList.Fields.CallReasonGuid.ToString)
+                m_DbFields.Add(cr(CallRecord.Fields.Attempts), CallRecordArchiveList.Fields.Attempts.ToString)
+                m_DbFields.Add(cr(CallRecord.Fields.CallSeq), CallRecordArchiveList.Fields.CallSeq.ToString)
+                m_DbFields.Add(cr(CallRecord.Fields.ModeName), CallRecordArchiveList.Fields.ModeName.ToString)
+                m_DbFields.Add(cr(CallRecord.Fields.DurationGeneratesAction), CallRecordArchiveList.Fields.DurationGeneratesAction.ToString)
 
                 Return m_DbFields
             End Function

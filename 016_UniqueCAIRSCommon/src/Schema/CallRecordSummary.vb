@@ -12,6 +12,13 @@ Public Class CallRecordSummary
         Total_Calls
         Total_Cost
         Total_Call_Duration
+        ' Aliases of the summary columns 018 ArchivedCalls and ActiveCalls select (COUNT/SUM ... AS); not table columns.
+        TotalRecords
+        TotalAttempts
+        TotalDurationSeconds
+        RecordCount
+        ChargeAmount
+        ChargeableDuration
 
     End Enum
 

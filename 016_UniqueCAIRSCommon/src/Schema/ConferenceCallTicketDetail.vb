@@ -67,6 +67,10 @@ Partial Public Class ConferenceCallTicketDetail
         m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.Connection_To_Requestor_Made_TimeStamp.ToString, False, GetType(System.DateTime), 0, , , , , "Requestor connected Time Stamp"))
         m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.UTC_Connection_To_Requestor_Made_TimeStamp.ToString, False, GetType(System.DateTime), 0, , , , , "ZULU (UTC) Requestor connected Time Stamp"))
         m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.OperatorStationNumber.ToString, False, GetType(String), 40, , , , , "The station number of the operator."))
+        m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.ConferenceTime.ToString, False, GetType(System.DateTime), 0, , , , , "The date and time the conference took place."))
+        m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.ConferenceBroke.ToString, False, GetType(System.DateTime), 0, , , , , "The date and time the conference broke up."))
+        m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.ResponseTime.ToString, False, GetType(System.DateTime), 0, , , , , "The date and time the operator responded."))
+        m_DbFields.Add(New DBField(TableName, ConferenceCallTicketDetail.Fields.CallIndicator.ToString, False, GetType(String), 40, , , , , "Whether the call was direct or forwarded."))
 
         Return m_DbFields
 
@@ -163,6 +167,11 @@ Partial Public Class ConferenceCallTicketDetail
         ' Names the client forms look up a grid column by (FrmTollTicketDockedDetail); no column of the table holds them, so the lookups find none.
         NumberOfParticipants
         ConferenceCallRoutingCodes
+        ' The conference's times and call indicator, which 018 TollTicketConference shows.
+        ConferenceTime
+        ConferenceBroke
+        ResponseTime
+        CallIndicator
     End Enum
 
 #End Region

@@ -15,6 +15,7 @@ Namespace Schema
             Temporary = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Temporary
             Alternate = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.Alternate
             FrozenCopy = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.FrozenCopy
+            CallOnly = Global.Unique.DTO.Table.DirectoryLine.PublishOptions.CallOnly
         End Enum
         ' ConfiguredSetDevice names a column's DBField as Fld(Fields.X), the same lookup as DBFieldItem.
         Public Function Fld(ByVal whichField As DirectoryLine.Fields) As DBField

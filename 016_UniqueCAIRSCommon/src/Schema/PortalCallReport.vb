@@ -237,6 +237,30 @@ Namespace Schema
                 m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.NetAccountPlanCost.ToString, GetType(Decimal)))
                 m_DbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.NetAccountSurcharge.ToString, GetType(Decimal)))
 
+                ' The charge columns of 018 CallRecordList and BillingAccount: the local total and the
+                ' charges are the call's charge as Cost gives it, the calculated cost is the priced cost
+                ' of the call record, the organisation's charge is its mission-funded part.
+                Dim localTotalField As New DBField(String.Empty, GetNonMissionFundedFieldDef(schTofS, schCallRecord, schBAC, schDetailHistory), Fields.LocalTotalCost.ToString, GetType(Decimal))
+                localTotalField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(localTotalField)
+                Dim chargesField As New DBField(String.Empty, GetNonMissionFundedFieldDef(schTofS, schCallRecord, schBAC, schDetailHistory), Fields.Charges.ToString, GetType(Decimal))
+                chargesField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(chargesField)
+                Dim orgChargeField As New DBField(String.Empty, GetMissionFundedFieldDef(schTofS, schCallRecord, schBAC, schDetailHistory), Fields.OrgCharge.ToString, GetType(Decimal))
+                orgChargeField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(orgChargeField)
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.Cost), Fields.CalculatedCost.ToString, GetType(Decimal)))
+                ' The cost type and the functionality of a call are its type of service.
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.Call_Type), Fields.CostTypeID.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(schTofS.TableName, schTofS.Fn(Table.TypeOfService.Fields.GUID), Fields.FunctionalityGUID.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.State), Fields.StateProvinceCode.ToString, GetType(String)))
+                ' The account the call was billed to (its bill's account) and the account the call was made on.
+                m_DbFields.Add(New DBField(schBilledHistory.TableName, schBilledHistory.Fn(Table.BilledHistory.Fields.BillingAccountGUID), Fields.EquipmentServiceBilledRecurringBilled_BillingAccount_GUID.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.BACGUID), Fields.EquipmentServiceBilledRecurring_BillingAccount_GUID.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.BACGUID), Fields.EquipmentServicesRecurringCalledIn_BillingAccount_GUID.ToString, GetType(Guid)))
+                m_DbFields.Add(schCallRecord(Table.CallRecord.Fields.CallReasonGuid), Fields.CallReasonGuid.ToString)
+                m_DbFields.Add(schBilledHistory(Table.BilledHistory.Fields.BillingCyclePlanGUID), Fields.BillingCyclePlanGUID.ToString)
+
                 Return m_DbFields
             End Function
 

@@ -334,6 +334,12 @@ Namespace Schema
                 Bill_To_Date
                 ' The alias of the record count 018's CallRecordArchiveList selects (COUNT(...) AS [TotalCount]); not a view column.
                 TotalCount
+                ' Columns 018 CallRecordArchive and ArchivedCalls read.
+                CallReasonGuid
+                Attempts
+                CallSeq
+                ModeName
+                DurationGeneratesAction
 
             End Enum
 

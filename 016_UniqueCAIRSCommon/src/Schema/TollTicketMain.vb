@@ -25,6 +25,8 @@ Namespace Schema
             Ticket_Type
             Ticket_Status
             Toll_Ticket_Comments
+            ' Whether the ticket was canceled; 018 TollTicketMain builds the list's drop-downs when it is shown.
+            CanceledCheckBox
         End Enum
         ''' <summary>
         ''' IDNumber and the two operator numbers are limited to 50 characters. Toll_Ticket_Comments
@@ -50,6 +52,7 @@ Namespace Schema
                 ttStatus.DropdownManager = DropdownManagerForTicketStatus()
                 .Add(ttStatus)
                 .Add(New Unique.Utilities.DBField(TableName, Fields.Toll_Ticket_Comments.ToString, False, GetType(String), , Unique.Utilities.DbFieldDefault.none, , , , "For the operator to make comments on the toll tickets"))
+                .Add(New Unique.Utilities.DBField(TableName, Fields.CanceledCheckBox.ToString, False, GetType(Boolean), , Unique.Utilities.DbFieldDefault.False, , , , "Whether the toll ticket was canceled."))
             End With
             Return m_DbFields
         End Function

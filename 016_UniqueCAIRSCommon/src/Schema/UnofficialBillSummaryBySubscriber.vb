@@ -69,6 +69,14 @@ Partial Public Class View
             collFields.Add(schAccount.DBFieldItem(BillingAccount.Fields.Account_Type), Fields.BillType.ToString)
             collFields.Add(schAccount.DBFieldItem(BillingAccount.Fields.Mail_Delivery_Preference), Fields.BillSendMethod.ToString)
             collFields.Add(New DBField(String.Empty, "NULL", Fields.BillingCycleName.ToString, GetType(String)))
+            collFields.Add(schHistory(BilledHistory.Fields.TotalCostIncreaseInDispute), Fields.TotalCostIncreaseInDispute.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.TotalCostAdjustedToApplyToBill), Fields.TotalCostAdjustedToApplyToBill.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.TotalCostOfNoBill), Fields.TotalCostOfNoBill.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.TotalCostAdjustedNotToApplyToBill), Fields.TotalCostAdjustedNotToApplyToBill.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.TotalCostReverseAdjustment), Fields.TotalCostReverseAdjustment.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.NetAccountPlanCost), Fields.NetAccountPlanCost.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.NetAccountLoadCost), Fields.NetAccountLoadCost.ToString)
+            collFields.Add(schHistory(BilledHistory.Fields.NetApplicationCost), Fields.NetApplicationCost.ToString)
             Return collFields
         End Function
 
@@ -163,6 +171,15 @@ Partial Public Class View
             BillType
             BillSendMethod
             BillingCycleName
+            ' Bill amounts 018 UnofficialBillSummaryBySubscriber sums (BilledHistory columns).
+            TotalCostIncreaseInDispute
+            TotalCostAdjustedToApplyToBill
+            TotalCostOfNoBill
+            TotalCostAdjustedNotToApplyToBill
+            TotalCostReverseAdjustment
+            NetAccountPlanCost
+            NetAccountLoadCost
+            NetApplicationCost
         End Enum
 
         ''' <summary>

@@ -54,6 +54,12 @@ Partial Public Class View
             Location
             Is_Automatic_Adjustment
             Is_Charge_Reimbursable
+            ' Charge totals 018 BilledInventoryDetail sums: fixed monthly recurring charges, usage, credits and the recurring charge amount.
+            BasicFixedMRC
+            CustomFixedMRC
+            UsageTotal
+            Credits
+            RCAmount
         End Enum
 
         Private Function GetFieldsRecurring() As DBFieldCollection
@@ -243,6 +249,15 @@ Partial Public Class View
             BillType
             BillSendMethod
             BillingCycleName
+            ' Bill amounts 018 UnofficialBillSummaryByNumber sums (BilledHistory columns); RCAmount is the recurring charge.
+            RCAmount
+            BasicRateCharge
+            BasicRateEndUserCharge
+            BasicRateLessEndUserCharge
+            BasicChargePartial
+            DetailCredits
+            CreditPercentage
+            TotalExpressAudit
         End Enum
 
 #Region " GetMetaProperties "
@@ -330,6 +345,14 @@ Partial Public Class View
                 .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Account_Type), Fields.BillType.ToString)
                 .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Mail_Delivery_Preference), Fields.BillSendMethod.ToString)
                 .Add(New DBField(String.Empty, "NULL", Fields.BillingCycleName.ToString, GetType(String)))
+                .Add(tblHistory.DBFieldItem(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), Fn(Fields.RCAmount))
+                .Add(tblHistory(BilledHistory.Fields.BasicRateCharge), Fn(Fields.BasicRateCharge))
+                .Add(tblHistory(BilledHistory.Fields.BasicRateEndUserCharge), Fn(Fields.BasicRateEndUserCharge))
+                .Add(tblHistory(BilledHistory.Fields.BasicRateLessEndUserCharge), Fn(Fields.BasicRateLessEndUserCharge))
+                .Add(tblHistory(BilledHistory.Fields.BasicChargePartial), Fn(Fields.BasicChargePartial))
+                .Add(tblHistory(BilledHistory.Fields.DetailCredits), Fn(Fields.DetailCredits))
+                .Add(tblHistory(BilledHistory.Fields.CreditPercentage), Fn(Fields.CreditPercentage))
+                .Add(tblHistory(BilledHistory.Fields.TotalExpressAudit), Fn(Fields.TotalExpressAudit))
             End With
             Return coll
         End Function

@@ -229,6 +229,8 @@ Namespace Schema
                 Created_Date
                 Organization_Name
                 BillingAddressGUID
+                ' True when the account has an organisation, subscriber or site association (as 018 BillingAccount's Do_IsAssigned checks).
+                IsAssigned
             End Enum
 
 #Region "Overrides"
@@ -309,6 +311,9 @@ Namespace Schema
                 m_DbFields.Add(New DBField(sch.Account.TableName, sch.Account.Fn(BillingAccount.Fields.Created_Date), Fields.Created_Date.ToString, GetType(Date)))
                 m_DbFields.Add(New DBField(sch.Org.TableName, sch.Org.Fn(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString, GetType(String)))
                 m_DbFields.Add(New DBField(sch.Account.TableName, sch.Account.Fn(BillingAccount.Fields.BillingAddressGUID), Fields.BillingAddressGUID.ToString, GetType(Guid)))
+                m_DbFields.Add(New DBField(String.Empty, "CAST(CASE WHEN " & sch.AccOrgAssoc.Fn(BillingAccountOrgAssoc.Fields.OrganizationGUID, True) & " IS NOT NULL OR " &
+                    sch.SubAssoc.Fn(BillingAccountSubscriberAssoc.Fields.SubscriberGUID, True) & " IS NOT NULL OR " &
+                    sch.AccSiteAssoc.Fn(BillingAccountSiteAssoc.Fields.SiteGUID, True) & " IS NOT NULL THEN 1 ELSE 0 END AS bit)", Fields.IsAssigned.ToString, GetType(Boolean)))
 
                 Return m_DbFields
             End Function

@@ -329,6 +329,19 @@ Partial Public Class View
             VehicleLog
             NetAccountPlanCost
             NetAccountSurcharge
+            ' Columns 018 CallRecordList and BillingAccount (bill total summary) read.
+            LocalTotalCost
+            CalculatedCost
+            OrgCharge
+            CostTypeID
+            StateProvinceCode
+            FunctionalityGUID
+            Charges
+            EquipmentServiceBilledRecurringBilled_BillingAccount_GUID
+            EquipmentServiceBilledRecurring_BillingAccount_GUID
+            EquipmentServicesRecurringCalledIn_BillingAccount_GUID
+            CallReasonGuid
+            BillingCyclePlanGUID
         End Enum
         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties

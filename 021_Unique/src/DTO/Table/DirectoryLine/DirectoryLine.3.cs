@@ -18,7 +18,9 @@ namespace Unique.DTO.Table.DirectoryLine
 		Temporary = 3,
 		Alternate = 4,
 		// Named by 001 FrmDirectoryLineListings (a new listing starts as a frozen copy); the next free value.
-		FrozenCopy = 5
+		FrozenCopy = 5,
+		// Named by 018 Organization's directory export, which leaves call-only listings out of the directory; the next free value.
+		CallOnly = 6
 	}
 
 	/// <summary>
