@@ -56,6 +56,14 @@ Imports System.Collections.Generic
         End Set
     End Property
     Public Property SecurityActionKey As String
+    Private m_actionLog As ActionLog
+    ''' <summary>The progress lines a long-running action adds as it works (018 ActiveCalls' directory update); made on first use.</summary>
+    Public ReadOnly Property ActionLog As ActionLog
+        Get
+            If m_actionLog Is Nothing Then m_actionLog = New ActionLog
+            Return m_actionLog
+        End Get
+    End Property
     Public Property HashTable() As Hashtable
         <System.Diagnostics.DebuggerHidden()> _
         Get

@@ -99,15 +99,15 @@ Public Class BulkImportProject
         ' defaults matches more than one.
         cmdBuilder.AddRawSQLText(
             $"SELECT TOP (1) 
-                {schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.BulkImportProjectGUID, True)}, 
+                {schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.GUID, True)}, 
                 {schema.SetSpecificDefault.Fn(CAIRS.Common.Schema.BulkImportProjectStandardSetDefault.Fields.StandardSetTemplateGUID, True)}, 
                 {schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.Import_Project_Identifier, True)}")
 
         ' A left outer join still returns the project when it has no standard set default. In
         ' that case the template GUID column is null.
-        cmdBuilder.AddLeftOuterJoin(schema.PrimaryData.TableName, schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.BulkImportProjectGUID, False), schema.SetSpecificDefault.TableName, schema.SetSpecificDefault.Fn(CAIRS.Common.Schema.BulkImportProjectStandardSetDefault.Fields.BulkImportProjectGUID, False), True, Nothing, False)
+        cmdBuilder.AddLeftOuterJoin(schema.PrimaryData.TableName, schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.GUID, False), schema.SetSpecificDefault.TableName, schema.SetSpecificDefault.Fn(CAIRS.Common.Schema.BulkImportProjectStandardSetDefault.Fields.BulkImportProjectGUID, False), True, Nothing, False)
         cmdBuilder.AddWhereClause()
-        cmdBuilder.AddSQLExpression(schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.BulkImportProjectGUID, True), "=", p_modelState.HashTable("GUID"), DbType.Guid)
+        cmdBuilder.AddSQLExpression(schema.PrimaryData.Fn(CAIRS.Common.Schema.BulkImportProject.Fields.GUID, True), "=", p_modelState.HashTable("GUID"), DbType.Guid)
 
         Using cmd = cmdBuilder.BuildDbCommand(True)
             ' The DataSet is disconnected, so it stays usable after the command is disposed.

@@ -2188,6 +2188,13 @@ Partial Public Class DAOBase
 
         Public Property UseBilledAssignmentSchemaForDeleteOnly As Boolean
 
+        ''' <summary>The helper itself, for settings built in a With block on a new helper (PortalChargesRecurring).</summary>
+        Public ReadOnly Property Self As DAOBaseHelper
+            Get
+                Return Me
+            End Get
+        End Property
+
         Private m_BilledAssignmentAssocSchema As IClsBilledAssignmentAssociationSchema
         Public Property BilledAssignmentAssocSchema() As IClsBilledAssignmentAssociationSchema
             Get

@@ -21,6 +21,9 @@ Imports Unique.Utilities.Search
 Public Class DAOHelper
     Implements IDisposable
 
+    ''' <summary>The include-table-name flag 018 ActiveCalls passes to the schemas' Fn: on, so columns are named with their table.</summary>
+    Public Const TEMP_BOOLEAN_FIX_DEFAULT_ON As Boolean = True
+
     Private m_db As Microsoft.Practices.EnterpriseLibrary.Data.Database
     Private m_databaseName As String
     Private m_dbCommandBuilder As DbCommandBuilder

@@ -103,7 +103,7 @@ Public Class PortalCallsByCallType
 
 		Dim ds As Data.DataSet = daoHelper.DB.ExecuteDataSet(dbCmd)
 		' Hashtable.Add throws if a DataSet entry is already present in the model state.
-		modelState.HashTable.Add(Display.KeyStore.DataSet, ds)
+		modelState.HashTable.Add(Utilities.ModelState.Key_DataSet, ds)
 
 	End Sub
 

@@ -58,7 +58,7 @@ Public Class PortalChargesOneTime
     Protected Overrides Sub DoList(ByVal p_modelState As ModelState)
         MyBase.DoList(p_modelState)
 
-        Dim ds As Data.DataSet = p_modelState.HashTable(Display.KeyStore.DataSet)
+        Dim ds As Data.DataSet = p_modelState.HashTable(Utilities.ModelState.Key_DataSet)
         Dim dtEquip As Data.DataTable
         ' Captions are set before the empty check, so a result with no rows still shows the
         ' renamed headers.
@@ -227,9 +227,9 @@ Public Class PortalChargesOneTime
     ''' </summary>
     Private Sub Do_GetOneTimeChargesForSMAllAcc(ByVal p_modelState As ModelState)
 
-        Dim subscriberGUID As New Guid(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.SubscriberGuid).ToString)
-        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.FromDate).ToString())
-        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.ToDate).ToString())
+        Dim subscriberGUID As New Guid(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeSummary.SubscriberGuid).ToString)
+        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeSummary.FromDate).ToString())
+        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeSummary.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeSummary
         Dim searchGrp As New Group(SearchOperator.[AND])
@@ -245,9 +245,9 @@ Public Class PortalChargesOneTime
     ''' </summary>
     Private Sub Do_GetOneTimeChargesForShowAll(ByVal p_modelState As ModelState)
 
-        Dim accountGUID As New Guid(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.AccountGuid).ToString)
-        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.FromDate).ToString())
-        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeSummary.ToDate).ToString())
+        Dim accountGUID As New Guid(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeSummary.AccountGuid).ToString)
+        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeSummary.FromDate).ToString())
+        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeSummary.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeSummary
         Dim searchGrp As New Group(SearchOperator.[AND])
@@ -261,10 +261,10 @@ Public Class PortalChargesOneTime
     ''' Detail rows for one billing period. The search also runs for Do_SearchOneTimeCharges.
     ''' </summary>
     Private Sub Do_GetOneTimeChargesDetail(ByVal p_modelState As ModelState)
-        Dim billingPeriodGUID As Guid = New Guid(p_modelState.HashTable.Item(Search.PortalOneTimeChargeDetail.SearchByID).ToString())
+        Dim billingPeriodGUID As Guid = New Guid(p_modelState.HashTable.Item(View.PortalOneTimeChargeDetail.SearchByID).ToString())
         Dim sc As New PortalOneTimeChargeDetail
         Dim searchGrp As New Group(SearchOperator.[AND])
-        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalOneTimeChargeDetail.Fields.BillingPeriodGuid), "=", billingPeriodGUID, Data.DbType.Guid))
+        searchGrp.AddItemToSearch(New Search.Item(sc.Fn(PortalOneTimeChargeDetail.Fields.BilledHistoryGUID), "=", billingPeriodGUID, Data.DbType.Guid))
         DoList(p_modelState, searchGrp, Keys.PortalOneTimeChargeDetail.List, Nothing)
     End Sub
 
@@ -272,9 +272,9 @@ Public Class PortalChargesOneTime
     ''' Detail for one subscriber across accounts. All three conditions are ANDed.
     ''' </summary>
     Private Sub Do_GetOneTimeChargesDetailForSMAllAcc(ByVal p_modelState As ModelState)
-        Dim subsAcctGuid As New Guid(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.SubscriberGuid).ToString)
-        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.FromDate).ToString())
-        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.ToDate).ToString())
+        Dim subsAcctGuid As New Guid(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeDetail.SubscriberGuid).ToString)
+        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeDetail.FromDate).ToString())
+        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeDetail.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeDetail
         Dim searchGrp As New Group(SearchOperator.[AND])
@@ -285,9 +285,9 @@ Public Class PortalChargesOneTime
     End Sub
 
     Private Sub Do_GetOneTimeChargesDetailForShowAll(ByVal p_modelState As ModelState)
-        Dim bacGuid As New Guid(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.BACGuid).ToString)
-        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.FromDate).ToString())
-        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(Search.PortalTCOOneTimeChargeDetail.ToDate).ToString())
+        Dim bacGuid As New Guid(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeDetail.BACGuid).ToString)
+        Dim fromDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeDetail.FromDate).ToString())
+        Dim toDate As DateTime = Convert.ToDateTime(p_modelState.HashTable.Item(View.PortalTCOOneTimeChargeDetail.ToDate).ToString())
 
         Dim sc As New PortalTCOOneTimeChargeDetail
         Dim searchGrp As New Group(SearchOperator.[AND])

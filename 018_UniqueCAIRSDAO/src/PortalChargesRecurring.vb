@@ -131,7 +131,7 @@ Partial Public Class PortalChargesRecurring
         cb.AddCommaToSQLText()
         ' The aliases come from the portal view schemas, so the result columns carry those
         ' views' field names.
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName) & " AS " & PortalRecurringChargeDetail.Fields.ChargeName.ToString)
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName) & " AS " & PortalRecurringChargeDetail.Fields.Description.ToString)
         cb.AddCommaToSQLText()
         cb.AddRawSQLText(eqSchema.FnChargeAmount & " AS " & View.PortalOneTimeChargeDetail.Fields.ItemCost.ToString)
         cb.AddCommaToSQLText()
@@ -164,16 +164,16 @@ Partial Public Class PortalChargesRecurring
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.ServiceCustomerGUID), "=", subscrGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SubscriberGUID), "=", subscrGUID, DbType.Guid))
         ' Convert.ToDateTime parses with the current culture and throws if the text is not a
         ' date.
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
         ' The date criteria use "=", so a row matches only when its start equals FromDate
         ' exactly and its end equals ToDate exactly.
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
 
         DoList(p_modelState, criteria, "PortalTCORecurringChargeSummary.List", String.Empty, Nothing)
     End Sub
@@ -190,10 +190,10 @@ Partial Public Class PortalChargesRecurring
 
         criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.BillingAccountGUID), "=", accGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
 
         ' This matches the subscriber version except that it filters on AccountGUID and uses
         ' the display that includes the account.
@@ -228,12 +228,12 @@ Partial Public Class PortalChargesRecurring
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.ServiceCustomerGUID), "=", servicecustomerGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.SubscriberGUID), "=", servicecustomerGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
         DoList(p_modelState, criteria, "PortalTCORecurringChargeDetail.List", String.Empty, Nothing)
 
     End Sub
@@ -242,19 +242,19 @@ Partial Public Class PortalChargesRecurring
         Dim backGUID As Guid
         Dim schema As PortalTCORecurringChargeDetail
 
-        ' The BACGUID value is matched against the BillingHistoryGUID field.
+        ' The BACGUID value is matched against the BillingAccountGUID field.
         backGUID = New Guid(p_modelState.HashTable("BACGUID").ToString())
 
         schema = New PortalTCORecurringChargeDetail()
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.BillingHistoryGUID), "=", backGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.BillingAccountGUID), "=", backGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
         DoList(p_modelState, criteria, "PortalTCORecurringChargeDetail.List.WithAccount", String.Empty, Nothing)
 
     End Sub

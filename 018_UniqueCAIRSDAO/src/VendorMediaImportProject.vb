@@ -217,7 +217,7 @@ Public Class VendorMediaImportProject
   ''' </summary>
   Private Function Count_HasEverBeenBilled_Project(ByVal projectGUID As Guid) As Integer
     'Check if it has ever been Billed. Two cases, bill imported or Call imported 
-    Dim fldBASBillGUID As String = schBillItemAssigned.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BillCurrencyCode)
+    Dim fldBASBillGUID As String = schBillItemAssigned.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BilledHistoryGUID)
     Dim countrec, countBillAssignment As Integer
 
     Dim dsrchba As New Utilities.Search.Group
@@ -238,7 +238,7 @@ Public Class VendorMediaImportProject
   ''' </summary>
   Private Function Count_HasEverBeenBilled_Group(ByVal groupGUID As Guid) As Integer
     'Check if it has ever been Billed. Two cases, bill imported or Call imported 
-    Dim fldBASBillGUID As String = schBillItemAssigned.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BillCurrencyCode)
+    Dim fldBASBillGUID As String = schBillItemAssigned.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BilledHistoryGUID)
     Dim countrec, countBillAssignment As Integer
 
     Dim dsrchba As New Utilities.Search.Group
@@ -413,7 +413,7 @@ Public Class VendorMediaImportProject
     Dim DaoCmd As New DAOHelper.DAOCommandBuilder(db)
     DaoCmd.AddRawSQLText("Update " & schVMPF.TableName)
     DaoCmd.AddRawSQLText(" SET ")
-    DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.StatusEnum), "=", Common.Schema.VendorMediaImportProjectFile.Status.Available, DbType.Byte)
+    DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.Status), "=", DTO.Table.VendorMediaImportProjectFile.Status.Ready_To_Import, DbType.Byte)
     DaoCmd.AddCommaToSQLText()
     DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.ErrorCount), "=", 0, DbType.Int16)
     DaoCmd.AddCommaToSQLText()
@@ -427,7 +427,7 @@ Public Class VendorMediaImportProject
     ' Only a file whose status is currently Complete is reset. A file in any other status is left
     ' unchanged, so running the rollback again on the same file does nothing.
     DaoCmd.AddRawSQLText(" AND ")
-    DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.StatusEnum), "=", Common.Schema.VendorMediaImportProjectFile.Status.Complete, DbType.Byte)
+    DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.Status), "=", DTO.Table.VendorMediaImportProjectFile.Status.Completed, DbType.Byte)
     db.DB.ExecuteNonQuery(DaoCmd.BuildDbCommand(True))
   End Sub
 #End Region

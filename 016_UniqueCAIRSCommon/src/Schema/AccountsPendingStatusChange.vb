@@ -105,7 +105,7 @@ Namespace Schema
                 m_DbFields.Add(adASM(AccountStatusManagement.Fields.Status), AdditionalFields.Pending_Status.ToString)
                 m_DbFields.Add(adASM(AccountStatusManagement.Fields.Date_Requested), AdditionalFields.Pending_Date_Requested.ToString)
                 m_DbFields.Add(adASC(AccountStatusChangeType.Fields.Status_Change_Type), AdditionalFields.Pending_Status_Change_Type.ToString)
-                m_DbFields.Add(New DBField(adASM.TableName, adASM.Fn(AccountStatusManagement.Fields.Date_Requested), AdditionalFields.FirstStepExecDate.ToString, GetType(Date)))
+                m_DbFields.Add(New AccountStatusManagement().DBFieldItem(AccountStatusManagement.Fields.Date_Requested), AdditionalFields.FirstStepExecDate.ToString)
 
                 Return m_DbFields
             End Function

@@ -102,7 +102,7 @@ Partial Public Class View
             ' it holds no fixed monthly, credit or recurring amount, as with the recurring columns above.
             afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.BasicFixedMRC.ToString, GetType(Decimal)))
             afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.CustomFixedMRC.ToString, GetType(Decimal)))
-            afields.Add(BilledInventoryDetailSchema.EquipmentServiceBilledOneTime.DBFieldItem(EquipmentServiceBilledOneTime.Fields.One_Time_Charge), Fields.UsageTotal.ToString)
+            afields.Add(New EquipmentServiceBilledOneTime().DBFieldItem(EquipmentServiceBilledOneTime.Fields.One_Time_Charge), Fields.UsageTotal.ToString)
             afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.Credits.ToString, GetType(Decimal)))
             afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.RCAmount.ToString, GetType(Decimal)))
 

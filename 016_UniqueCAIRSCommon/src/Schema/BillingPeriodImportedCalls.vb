@@ -131,6 +131,8 @@ Namespace Schema
 
 			m_DbFields.Add(New DBField(Me.TableName, Fields.Data_Usage_In_KB.ToString, False, GetType(Double),
 				p_fieldDescription:="The data usage for the call, rounded to KB (kilobytes)"))
+			m_DbFields.Add(New DBField(Me.TableName, Fields.UsageUnits.ToString, False, GetType(Decimal),
+				p_fieldDescription:="The units of usage billed for the call."))
 
 			' Money columns (Cost, Foreign_Currency_Cost, Exchange_Rate) use Decimal so amounts
 			' don't pick up binary floating-point rounding. Data usage is a measurement and uses
@@ -426,6 +428,8 @@ Namespace Schema
 			''' Data usage for an imported call record
 			''' </summary>
 			Data_Usage_In_KB
+			' The units of usage of the call, which 018 VendorInvoice lists.
+			UsageUnits
 			''' <summary>
 			''' Cost in local currency
 			''' </summary>

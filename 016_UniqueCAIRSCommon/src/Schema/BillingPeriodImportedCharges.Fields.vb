@@ -18,6 +18,8 @@ Namespace Schema
             SubscriberGUID
             VendorImportFileGUID
             CustomerCodeGUID
+            ' The units of usage of the charge, which 018 VendorInvoice lists.
+            UsageUnits
             BillingFundedProgramGUID
             CurrencyExchangeRateDetailGUID
             CurrencyExchangeRateMainGUID

@@ -144,6 +144,8 @@ Namespace Schema
                         , "The vendor equipment name related to this charge."))
             m_DbFields.Add(New DBField(TableName, BillingPeriodImportedCharges.Fields.Quantity.ToString, False, GetType(Decimal), 0, , , ,
                         , "The quantity of items related to this charge."))
+            m_DbFields.Add(New DBField(TableName, BillingPeriodImportedCharges.Fields.UsageUnits.ToString, False, GetType(Decimal), 0, , , ,
+                        , "The units of usage billed for this charge."))
             ' With DbFieldDefault.Zero on a Boolean column, a new row defaults to not mission
             ' funded.
             m_DbFields.Add(New DBField(TableName, BillingPeriodImportedCharges.Fields.Is_Mission_Funded.ToString, True, GetType(Boolean), 0, DbFieldDefault.Zero, , ,

@@ -369,6 +369,7 @@ Namespace Schema
                 ' Grouping on the rebilled run puts charges that differ only in
                 ' RebilledBillingRunGUID on separate rows.
                 fieldCollection.Add(sch.Charge(BillingPeriodImportedCharges.Fields.RebilledBillingRunGUID), Fields.RebilledBillingPeriodGUID.ToString, Utilities.DBField.SqlAggregateType.GroupBy)
+                fieldCollection.Add(sch.Charge(BillingPeriodImportedCharges.Fields.CustomerCodeGUID), Fields.ChargeGroupKey.ToString, Utilities.DBField.SqlAggregateType.GroupBy)
 
                 Return fieldCollection
             End Function
@@ -464,6 +465,8 @@ Namespace Schema
 
                 BillingAccountGUID
                 SiteGUID
+                ' The charge group of the charges: their customer code (NULL: rejected, no customer code matched).
+                ChargeGroupKey
             End Enum
 
 

@@ -259,7 +259,18 @@ Namespace Schema
                 m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.BACGUID), Fields.EquipmentServiceBilledRecurring_BillingAccount_GUID.ToString, GetType(Guid)))
                 m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.BACGUID), Fields.EquipmentServicesRecurringCalledIn_BillingAccount_GUID.ToString, GetType(Guid)))
                 m_DbFields.Add(schCallRecord(Table.CallRecord.Fields.CallReasonGuid), Fields.CallReasonGuid.ToString)
-                m_DbFields.Add(schBilledHistory(Table.BilledHistory.Fields.BillingCyclePlanGUID), Fields.BillingCyclePlanGUID.ToString)
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.Call_Date), Fields.StartTime.ToString, GetType(DateTime)))
+                Dim endTimeField As New DBField(String.Empty, "DATEADD(second, ISNULL(" & schCallRecord.Fn(Table.CallRecord.Fields.Call_Duration, True) & ", 0), " & schCallRecord.Fn(Table.CallRecord.Fields.Call_Date, True) & ")", Fields.EndTime.ToString, GetType(DateTime))
+                endTimeField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(endTimeField)
+                Dim chargeAmountField As New DBField(String.Empty, GetNonMissionFundedFieldDef(schTofS, schCallRecord, schBAC, schDetailHistory), Fields.ChargeAmount.ToString, GetType(Decimal))
+                chargeAmountField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(chargeAmountField)
+                Dim missionChargeField As New DBField(String.Empty, GetMissionFundedFieldDef(schTofS, schCallRecord, schBAC, schDetailHistory), Fields.MissionFundedChargeAmount.ToString, GetType(Decimal))
+                missionChargeField.IncludeTableNameWhenBuildingTextForDbView = False
+                m_DbFields.Add(missionChargeField)
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.Call_Duration), Fields.ChargeableDuration.ToString, GetType(Integer)))
+                m_DbFields.Add(New DBField(schCallRecord.TableName, schCallRecord.Fn(Table.CallRecord.Fields.GUID), Fields.CallRecordGUID.ToString, GetType(Guid)))
 
                 Return m_DbFields
             End Function

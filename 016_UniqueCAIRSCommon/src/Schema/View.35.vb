@@ -345,7 +345,7 @@ Partial Public Class View
                 .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Account_Type), Fields.BillType.ToString)
                 .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Mail_Delivery_Preference), Fields.BillSendMethod.ToString)
                 .Add(New DBField(String.Empty, "NULL", Fields.BillingCycleName.ToString, GetType(String)))
-                .Add(tblHistory.DBFieldItem(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), Fn(Fields.RCAmount))
+                .Add(New BilledHistory().DBFieldItem(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), Fn(Fields.RCAmount))
                 .Add(tblHistory(BilledHistory.Fields.BasicRateCharge), Fn(Fields.BasicRateCharge))
                 .Add(tblHistory(BilledHistory.Fields.BasicRateEndUserCharge), Fn(Fields.BasicRateEndUserCharge))
                 .Add(tblHistory(BilledHistory.Fields.BasicRateLessEndUserCharge), Fn(Fields.BasicRateLessEndUserCharge))

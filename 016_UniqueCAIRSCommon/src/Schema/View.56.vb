@@ -341,7 +341,14 @@ Partial Public Class View
             EquipmentServiceBilledRecurring_BillingAccount_GUID
             EquipmentServicesRecurringCalledIn_BillingAccount_GUID
             CallReasonGuid
-            BillingCyclePlanGUID
+            ' Columns 018 ActiveCalls reads: the call's start and end, its charge (and mission-funded part),
+            ' its chargeable duration in seconds and the call record's GUID.
+            StartTime
+            EndTime
+            ChargeAmount
+            MissionFundedChargeAmount
+            ChargeableDuration
+            CallRecordGUID
         End Enum
         Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
             Dim returnObject As New Meta.DBSchema.MetaSchemaProperties

@@ -21,6 +21,15 @@ namespace Unique.Framework.BulkImport
         {
             p_modelState.Exception = new UniqueException("The bulk upload engine is not part of this build.");
         }
+
+        /// <summary>
+        /// Sets the model state's exception to say that the bulk upload is not part of this build
+        /// (018 BulkImportProject's update of the pending import records after a project change).
+        /// </summary>
+        public static void UpdateAfterProjectChange(ModelState p_modelState, UserPrivileges p_userPrivileges)
+        {
+            p_modelState.Exception = new UniqueException("The bulk upload engine is not part of this build.");
+        }
     }
 }
 

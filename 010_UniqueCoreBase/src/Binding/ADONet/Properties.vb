@@ -147,6 +147,13 @@ Namespace Binding.ADONet
             FixedDecimal
             Number
             LocalizedString
+            ' Named by 018 (VendorInvoice, ActiveCalls, PortalChargesRecurring, BillingAccountFunding).
+            TwoDecimalPlaces
+            HoursMinutesSeconds
+            [Integer]
+            PhoneNumber
+            TimeDuration
+            DecimalData
         End Enum
 
         ''' <summary>

@@ -214,14 +214,14 @@ Namespace Global.Unique.CAIRS.DAO
       ' DoList call above.
       If Not ADOMod.IsDatasetWithRows(ds) Then Return
 
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.StartTime))) = ADONet.Properties.DataFormat.DateAndTime
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.ChargeAmount))) = ADONet.Properties.DataFormat.Currency
-      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(CallRecordList.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(View.CallRecordList.Fields.StartTime))) = ADONet.Properties.DataFormat.DateAndTime
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(View.CallRecordList.Fields.EndTime))) = ADONet.Properties.DataFormat.TimeDuration
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(View.CallRecordList.Fields.ChargeAmount))) = ADONet.Properties.DataFormat.Currency
+      Common.Display.Properties.ColumnDataFormat(dtCallRecords.Columns(rCallRecord.Fn(View.CallRecordList.Fields.ChargeableDuration))) = ADONet.Properties.DataFormat.Integer
     End Sub
 
     Private Sub UpdateCaptionsForBilledHistoryDetails(dtCalls As DataTable, accountType As Schema.BillingAccount.Account_Type)
-      If accountType = Schema.BillingAccount.Account_Type.ReimbursableAccountType Then
+      If accountType = Schema.BillingAccount.Account_Type.Mission Then
         SetColumnCaptionIfColumnExists(dtCalls, Schema.View.CallRecordList.Fields.ChargeAmount.ToString, "Reimbursable Charge")
       Else
         SetColumnCaptionIfColumnExists(dtCalls, Schema.View.CallRecordList.Fields.ChargeAmount.ToString, "Charge")
@@ -285,7 +285,7 @@ Namespace Global.Unique.CAIRS.DAO
 
     Protected Overrides Function DoSummaryList_DefaultGroupByField(p_modelState As ModelState, displayKey As String) As String
       ' Summaries group on the aggregate view's RecordGUID unless other grouping is given.
-      Return Schema.View.CallAggregateList.Fields.RecordGUID.ToString()
+      Return Schema.View.CallRecordList.Fields.GUID.ToString()
     End Function
 
     Protected Overrides Function DoSummaryList_SelectClauseOverrideFields(p_modelState As ModelState, groupByFields As String, displayKey As String) As String
@@ -301,9 +301,9 @@ Namespace Global.Unique.CAIRS.DAO
       Return groupByFields & _
         If(groupByFields = String.Empty, String.Empty, ",") & _
        "COUNT(*) AS " & RecordCount & "," & _
-       "SUM(" & SchemaCallRec.Fn(CallRecordList.Fields.ChargeAmount) & " + " _
-        & SchemaCallRec.Fn(CallRecordList.Fields.MissionFundedChargeAmount) & ") AS " & ChargeAmount & "," & _
-       "SUM( CAST(" & SchemaCallRec.Fn(CallRecordList.Fields.ChargeableDuration) & " as bigint)) AS " & ChargeableDuration
+       "SUM(" & SchemaCallRec.Fn(View.CallRecordList.Fields.ChargeAmount) & " + " _
+        & SchemaCallRec.Fn(View.CallRecordList.Fields.MissionFundedChargeAmount) & ") AS " & ChargeAmount & "," & _
+       "SUM( CAST(" & SchemaCallRec.Fn(View.CallRecordList.Fields.ChargeableDuration) & " as bigint)) AS " & ChargeableDuration
     End Function
 
 #End Region
@@ -368,7 +368,7 @@ Namespace Global.Unique.CAIRS.DAO
 
             Dim displayHelper As New DisplayBuilderHelper
             ' Add the filters
-            Dim schemaCallRecordList As New CallRecordList
+            Dim schemaCallRecordList As New View.CallRecordList
 
             Using dr As DbDataReader = displayHelper.ExecuteReaderByUserPrivileges(p_modelState, conn, _
                  "ActiveCalls.List", _
@@ -490,7 +490,7 @@ Namespace Global.Unique.CAIRS.DAO
           Dim displayHelper As New DisplayBuilderHelper
 
           ' Add the filters
-          Dim schemaCallRecordList As New CallRecordList
+          Dim schemaCallRecordList As New View.CallRecordList
           Dim schemaCallRecord As New Schema.CallRecord
           Dim batchCount As Integer = 0
           Dim searchGroup As New Search.Group
@@ -574,8 +574,8 @@ Namespace Global.Unique.CAIRS.DAO
       Dim ColumnOrder As String
 
       Dim CommandBuilder As New DAOHelper.DAOCommandBuilder(dao)
-      ColumnExpr = Schema.Fn(Schema.Fields.RequestParameters, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON)
-      ColumnOrder = Schema.Fn(Schema.Fields.CreatedDate, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON)
+      ColumnExpr = Schema.Fn(Schema.Fields.Reprice_Parameters, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON)
+      ColumnOrder = Schema.Fn(Schema.Fields.Date_Time, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON)
       With CommandBuilder
         .AddRawSQLText("SELECT " & ColumnExpr & " FROM UCE_RepriceCalls_Request")
 
@@ -604,8 +604,8 @@ Namespace Global.Unique.CAIRS.DAO
       Dim row As DataRow = table.NewRow
       ' Every request gets a fresh SettingGUID, so repeated identical requests are stored as
       ' separate rows.
-      row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.SettingGUID)) = Guid.NewGuid
-      row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.RequestParameters)) = requestParameters
+      row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.GUID)) = Guid.NewGuid
+      row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.Reprice_Parameters)) = requestParameters
       ' New requests always start as not-started. GetRepriceRequest_RequestParametersCommand
       ' filters on this status column.
       row.Item(schemaRequest.Fn(UCE_RepriceCalls_Request.Fields.Status)) = Common.Constants.UCE_REQUEST_STATUS_NOTSTARTED
@@ -664,7 +664,7 @@ Namespace Global.Unique.CAIRS.DAO
       With CommandBuilder
         .AddRawSQLText("SELECT * From " & Schema.TableName)
         .AddRawSQLText(" WHERE ")
-        .AddSQLExpression(Schema.Fn(Schema.Fields.SettingGUID, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON), "=", Guid.Empty, DbType.Guid)
+        .AddSQLExpression(Schema.Fn(Schema.Fields.GUID, DAOHelper.TEMP_BOOLEAN_FIX_DEFAULT_ON), "=", Guid.Empty, DbType.Guid)
       End With
       Return CommandBuilder.BuildDbCommand
     End Function
