@@ -114,9 +114,9 @@ Public Class ConnectionGroup
   Private Sub Do_ListByBuildingService(ByVal p_modelState As Utilities.ModelState)
     Dim sb As New System.Text.StringBuilder
     sb.Append(" ORDER BY ")
-    sb.Append(Schema.View.BuildingCableService.Fields.BuildingNbr.ToString)
+    sb.Append(Schema.View.BuildingCableService.Fields.Building_Name.ToString)
     sb.Append(",")
-    sb.Append(Schema.View.BuildingCableService.Fields.CableName.ToString)
+    sb.Append(Schema.View.BuildingCableService.Fields.Connection_Name.ToString)
 
     Dim columnstoDisplay As String = Schema.View.BuildingCableService.Fields.ServiceCount.ToString
 
@@ -169,8 +169,8 @@ Public Class ConnectionGroup
 
     Dim dataHelper As New DAOHelper(Nothing, Nothing, Nothing)
     ' Built once and reused for every path GUID checked below. It tests whether
-    ' CrossPath.TargetPath references the path.
-    Dim recordInUseCmd As Data.Common.DbCommand = RecordInUseCommand(dataHelper, "CrossPath", Schema.CrossPath.Fields.TargetPath.ToString)
+    ' CrossPath.ConnectionPathGUID references the path.
+    Dim recordInUseCmd As Data.Common.DbCommand = RecordInUseCommand(dataHelper, "CrossPath", Schema.CrossPath.Fields.ConnectionPathGUID.ToString)
 
     'Get a data table for conflicts
     Dim mismatchSchema As New Schema.MergeMismatchError
@@ -249,7 +249,7 @@ Public Class ConnectionGroup
           For z = 0 To System.Math.Max(ConnectionPathInUseCriteriaSegment.Rows.Count, targetFillCriteria.Rows.Count) - 1
             'One connection is pulling more tha other, need to loop differently
             Dim po As Data.DataRow = mismatchTable.NewRow
-            po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.PathCount)) = sourceRowTable(PathCountPathName)
+            po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Path_Number)) = sourceRowTable(PathCountPathName)
 
             If ConnectionPathInUseCriteriaSegment.Rows.Count > z Then
               alData.CurrentRow = ConnectionPathInUseCriteriaSegment.Rows(z)
@@ -259,22 +259,22 @@ Public Class ConnectionGroup
                 'We have a set
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.DirectoryNumber
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.SetGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set_Device)
               ElseIf alData.SegmentGUID <> Guid.Empty Then
                 'We have a Circuit
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.CircuitName
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.SegmentGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Segment)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Circuit)
               ElseIf alData.CiscoGUID <> Guid.Empty Then
                 'We have a Cisco
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.DirectoryNumber
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.CiscoGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco_Device)
               ElseIf alData.AS5300GUID <> Guid.Empty Then
                 'We have an AS5300
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Item_Name)) = alData.DirectoryNumber
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.SourceGuid)) = alData.AS5300GUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Source_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300_Device)
               End If
             End If
 
@@ -284,22 +284,22 @@ Public Class ConnectionGroup
                 'We have a set
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.DirectoryNumber
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.SetGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Set_Device)
               ElseIf alData.SegmentGUID <> Guid.Empty Then
                 'We have a Circuit
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.CircuitName
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.SegmentGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Segment)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Circuit)
               ElseIf alData.CiscoGUID <> Guid.Empty Then
                 'We have a Cisco
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.DirectoryNumber
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.CiscoGUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.Cisco_Device)
               ElseIf alData.AS5300GUID <> Guid.Empty Then
                 'We have an AS5300
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Item_Name)) = alData.DirectoryNumber
                 po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.OtherGuid)) = alData.AS5300GUID
-                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300)
+                po(mismatchSchema.Fn(Schema.MergeMismatchError.Fields.Other_Type)) = Schema.View.AssignmentList.AssignmentTypeAsString(Schema.View.AssignmentList.AssignmentType.AS5300_Device)
               End If
             End If
 
@@ -324,14 +324,14 @@ Public Class ConnectionGroup
     command.AddRawSQLText("UPDATE ")
     command.AddRawSQLText("CrossPath")
     command.AddRawSQLText(" SET ")
-    command.AddRawSQLText(Schema.CrossPath.Fields.TargetPath.ToString)
+    command.AddRawSQLText(Schema.CrossPath.Fields.ConnectionPathGUID.ToString)
     command.AddRawSQLText("=")
     ' AddSQLParameter comes before AddSQLExpression, so Parameters(0) is the new value in SET
     ' and Parameters(1) is the path matched in WHERE. The same order holds for all three update
     ' commands, and the assignments below rely on it.
     command.AddSQLParameter("SourcePath", Guid.Empty, Data.DbType.Guid)
     command.AddRawSQLText(" WHERE ")
-    command.AddSQLExpression(Schema.CrossPath.Fields.TargetPath.ToString, "=", Guid.Empty, Data.DbType.Guid)
+    command.AddSQLExpression(Schema.CrossPath.Fields.ConnectionPathGUID.ToString, "=", Guid.Empty, Data.DbType.Guid)
     updateCrossPathCommand = command.BuildDbCommand(True)
 
     Dim updateConnMultipleCommand As Data.Common.DbCommand

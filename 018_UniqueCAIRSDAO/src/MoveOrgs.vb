@@ -17,9 +17,9 @@ Public Class MoveOrgs
         Dim sch As New OrgData
         Using dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
             Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
-            builder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.OrganizationGUID) & "," & sch.Fn(OrgData.Fields.OrganizationName) & "," &
-                                  sch.Fn(OrgData.Fields.ParentOrganizationGUID) & "," & sch.Fn(OrgData.Fields.OrganizationLevel) &
-                                  " FROM " & sch.TableName & " ORDER BY " & sch.Fn(OrgData.Fields.OrganizationName))
+            builder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.GUID) & "," & sch.Fn(OrgData.Fields.Organization_Name) & "," &
+                                  sch.Fn(OrgData.Fields.ParentGUID) & "," & sch.Fn(OrgData.Fields.Organization_Level) &
+                                  " FROM " & sch.TableName & " ORDER BY " & sch.Fn(OrgData.Fields.Organization_Name))
             Using command As DbCommand = builder.BuildDbCommand(True)
                 Dim ds As DataSet = dbHelper.DB.ExecuteDataSet(command)
                 ds.Tables(0).TableName = sch.TableName
@@ -38,8 +38,8 @@ Public Class MoveOrgs
             Dim parentOf As New Dictionary(Of Guid, Guid)
             Dim levelOf As New Dictionary(Of Guid, Integer)
             Dim builder As New DAOHelper.DAOCommandBuilder(dbHelper)
-            builder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.OrganizationGUID) & "," & sch.Fn(OrgData.Fields.ParentOrganizationGUID) & "," &
-                                  sch.Fn(OrgData.Fields.OrganizationLevel) & " FROM " & sch.TableName)
+            builder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.GUID) & "," & sch.Fn(OrgData.Fields.ParentGUID) & "," &
+                                  sch.Fn(OrgData.Fields.Organization_Level) & " FROM " & sch.TableName)
             Using command As DbCommand = builder.BuildDbCommand(True)
                 For Each row As DataRow In dbHelper.DB.ExecuteDataSet(command).Tables(0).Rows
                     Dim rowGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(row(0))
@@ -72,14 +72,14 @@ Public Class MoveOrgs
             Using connection As DbConnection = dbHelper.DB.CreateConnection()
                 connection.Open()
                 Using transaction As DbTransaction = connection.BeginTransaction()
-                    Dim parentCommand As DbCommand = dbHelper.DB.GetSqlStringCommand("UPDATE " & sch.TableName & " SET " & sch.Fn(OrgData.Fields.ParentOrganizationGUID) & " = @Parent WHERE " &
-                                                                                   sch.Fn(OrgData.Fields.OrganizationGUID) & " = @Org")
+                    Dim parentCommand As DbCommand = dbHelper.DB.GetSqlStringCommand("UPDATE " & sch.TableName & " SET " & sch.Fn(OrgData.Fields.ParentGUID) & " = @Parent WHERE " &
+                                                                                   sch.Fn(OrgData.Fields.GUID) & " = @Org")
                     dbHelper.DB.AddInParameter(parentCommand, "@Parent", DbType.Guid, Unique.Utilities.GuidHelper.GuidToDbObject(newParentGuid))
                     dbHelper.DB.AddInParameter(parentCommand, "@Org", DbType.Guid, orgGuid)
                     dbHelper.DB.ExecuteNonQuery(parentCommand, transaction)
                     For Each movedGuid As Guid In moved
-                        Dim levelCommand As DbCommand = dbHelper.DB.GetSqlStringCommand("UPDATE " & sch.TableName & " SET " & sch.Fn(OrgData.Fields.OrganizationLevel) & " = @Level WHERE " &
-                                                                                      sch.Fn(OrgData.Fields.OrganizationGUID) & " = @Org")
+                        Dim levelCommand As DbCommand = dbHelper.DB.GetSqlStringCommand("UPDATE " & sch.TableName & " SET " & sch.Fn(OrgData.Fields.Organization_Level) & " = @Level WHERE " &
+                                                                                      sch.Fn(OrgData.Fields.GUID) & " = @Org")
                         dbHelper.DB.AddInParameter(levelCommand, "@Level", DbType.Byte, CByte(levelOf(movedGuid) + levelChange))
                         dbHelper.DB.AddInParameter(levelCommand, "@Org", DbType.Guid, movedGuid)
                         dbHelper.DB.ExecuteNonQuery(levelCommand, transaction)

@@ -114,7 +114,7 @@ Public Class Organization
         Dim sg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[AND])
         ' Limits the tree to roots, whose parent reference is NULL. The search group reaches the
         ' list through the model state.
-        sg.AddItemToSearch(New Unique.Utilities.Search.Item(displayItem.SchemaRef.Fn(OrgData.Fields.ParentOrganizationGUID), " IS ", DBNull.Value, DbType.Guid))
+        sg.AddItemToSearch(New Unique.Utilities.Search.Item(displayItem.SchemaRef.Fn(OrgData.Fields.ParentGUID), " IS ", DBNull.Value, DbType.Guid))
         p_modelState.HashTable("SearchController_SearchGroup") = sg
 
         Me.DoList(p_modelState, displayItem, False)
@@ -151,10 +151,10 @@ Public Class Organization
 
         ' Only the key and the association column are selected. The first table holds
         ' organizations already linked to the GUID, sorted by name.
-        Dim selectFields As String = sch.Fn(Schema.OrgData.Fields.OrganizationGUID) & "," & p_fieldname
+        Dim selectFields As String = sch.Fn(Schema.OrgData.Fields.GUID) & "," & p_fieldname
 
         Dim table As DataTable = DoSelectWithoutDisplay(sch.TableName, searchItem, , _
-                                                        " ORDER BY " & sch.Fn(Schema.OrgData.Fields.OrganizationName), _
+                                                        " ORDER BY " & sch.Fn(Schema.OrgData.Fields.Organization_Name), _
                                                         0, selectFields)
 
         Dim ds As New DataSet
@@ -165,16 +165,16 @@ Public Class Organization
         ' record.
         searchItem = New Unique.Utilities.Search.Item(p_fieldname, " IS NOT ", DBNull.Value, DbType.Guid)
 
-        Dim inUseTable As DataTable = DoSelectWithoutDisplay(sch.TableName, searchItem, , , 0, sch.Fn(Schema.OrgData.Fields.OrganizationGUID))
+        Dim inUseTable As DataTable = DoSelectWithoutDisplay(sch.TableName, searchItem, , , 0, sch.Fn(Schema.OrgData.Fields.GUID))
         inUseTable.TableName = "RecordsInUse"
         ds.Tables.Add(inUseTable)
 
-        OrgAssocDoList_DoList_AfterDataLoaded(p_modelState, ds, table, p_fieldname, sch.Fn(Schema.OrgData.Fields.OrganizationGUID), sch.TableName, sch)
+        OrgAssocDoList_DoList_AfterDataLoaded(p_modelState, ds, table, p_fieldname, sch.Fn(Schema.OrgData.Fields.GUID), sch.TableName, sch)
 
-        Dim column As DataColumn = table.Columns(sch.Fn(Schema.OrgData.Fields.OrganizationGUID))
+        Dim column As DataColumn = table.Columns(sch.Fn(Schema.OrgData.Fields.GUID))
         ' The key column takes the name field's name as its caption, with underscores turned into
         ' spaces; for example, a field named A_B is captioned "A B".
-        column.Caption = Replace(sch.Fn(Schema.OrgData.Fields.OrganizationName), "_", Space(1))
+        column.Caption = Replace(sch.Fn(Schema.OrgData.Fields.Organization_Name), "_", Space(1))
 
         p_modelState.HashTable("DataSet") = ds
 
@@ -188,7 +188,7 @@ Public Class Organization
 
         Dim columName As String = String.Empty
 
-        Dim RecordFN As String = sch.Fn(OrgData.Fields.OrganizationGUID)
+        Dim RecordFN As String = sch.Fn(OrgData.Fields.GUID)
         ' The related column is the first Guid-typed column other than the organization key. Any
         ' other Guid column placed ahead of it would be picked instead.
         For Each column As DataColumn In dt.Columns
@@ -228,7 +228,7 @@ Public Class Organization
             daoCmdBldrSetData.AddSQLExpression(RecordFN, "=", Guid.Empty, DbType.Guid)
             Dim dbCmdUnSetData As DbCommand = daoCmdBldrSetData.BuildDbCommand(True)
 
-            Dim recordGUIDOrdinal As Integer = dt.Columns(sch.Fn(OrgData.Fields.OrganizationGUID)).Ordinal
+            Dim recordGUIDOrdinal As Integer = dt.Columns(sch.Fn(OrgData.Fields.GUID)).Ordinal
             Dim organizationGUIDOrdinal As Integer = dt.Columns(columName).Ordinal
 
             ' Only added and deleted rows are written. An added row points the organization's
@@ -313,18 +313,18 @@ Public Class Organization
         ' children are level-4 rows and peers are level-3 rows that still name it as parent.
         cmdBuilder.AddSelectAllFromTable(sch.TableName)
         cmdBuilder.AddWhereClause()
-        cmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.ParentOrganizationGUID), "=", rootGUID, DbType.Guid)
+        cmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.ParentGUID), "=", rootGUID, DbType.Guid)
         cmdBuilder.AddAndClause()
-        cmdBuilder.AddRawSQLText(sch.Fn(OrgData.Fields.OrganizationLevel))
+        cmdBuilder.AddRawSQLText(sch.Fn(OrgData.Fields.Organization_Level))
         cmdBuilder.AddRawSQLText(" = ")
 
         cmdBuilder.AddRawSQLText("(")
         cmdBuilder.AddSelectClause()
-        cmdBuilder.AddRawSQLText(sch.Fn(OrgData.Fields.OrganizationLevel))
+        cmdBuilder.AddRawSQLText(sch.Fn(OrgData.Fields.Organization_Level))
         cmdBuilder.AddFromClause()
         cmdBuilder.AddRawSQLText(sch.TableName)
         cmdBuilder.AddWhereClause()
-        cmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.OrganizationGUID), "=", rootGUID, DbType.Guid)
+        cmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.GUID), "=", rootGUID, DbType.Guid)
         cmdBuilder.AddRawSQLText(")")
 
         If isChild Then
@@ -394,7 +394,7 @@ Public Class Organization
         ' offset. The starting values equal the root case, so leading root rows need no lookup.
         For Each r As DataRow In dt.Rows
 
-            Dim parentOrgGuid As Guid = GuidHelper.ObjectToGuid(r(sch.Fn(OrgData.Fields.ParentOrganizationGUID)))
+            Dim parentOrgGuid As Guid = GuidHelper.ObjectToGuid(r(sch.Fn(OrgData.Fields.ParentGUID)))
 
             If parentOrgGuid <> lastUsedParentOrgGuid Then
                 lastUsedParentOrgGuid = parentOrgGuid
@@ -420,7 +420,7 @@ Public Class Organization
             ' gives a peer at level 3. CByte throws OverflowException if the sum exceeds 255.
             Dim newOrgLevel As Byte = CByte(parentOrgLevel + orgOffset)
 
-            r(sch.Fn(OrgData.Fields.OrganizationLevel)) = newOrgLevel
+            r(sch.Fn(OrgData.Fields.Organization_Level)) = newOrgLevel
 
         Next
 
@@ -450,7 +450,7 @@ Public Class Organization
         Dim newOrgAsRoot As Boolean? = ConvHelper.TryBoolean(p_modelState.HashTable("SetAsRoot"))
 
         ' Get new Parent And check value
-        Dim parentGuidFN As String = sch.Fn(OrgData.Fields.ParentOrganizationGUID)
+        Dim parentGuidFN As String = sch.Fn(OrgData.Fields.ParentGUID)
 
         Dim parentColumnExists As Boolean = dt.Columns.Contains(parentGuidFN)
 
@@ -460,7 +460,7 @@ Public Class Organization
         Dim currentParentGuid As Guid = Guid.Empty
 
         If parentColumnExists Then
-            newParentGuid = GuidHelper.ObjectToGuid(dr(sch.Fn(OrgData.Fields.ParentOrganizationGUID), DataRowVersion.Current))
+            newParentGuid = GuidHelper.ObjectToGuid(dr(sch.Fn(OrgData.Fields.ParentGUID), DataRowVersion.Current))
             currentParentGuid = GuidHelper.ObjectToGuid(dr(parentGuidFN, DataRowVersion.Original))
         End If
 
@@ -469,7 +469,7 @@ Public Class Organization
             ' even as False.
             If currentParentGuid <> newParentGuid OrElse newOrgAsChild IsNot Nothing OrElse newOrgAsRoot IsNot Nothing Then
 
-                Dim currentOrgLevel As Integer = CInt(dr(sch.Fn(OrgData.Fields.OrganizationLevel), DataRowVersion.Original))
+                Dim currentOrgLevel As Integer = CInt(dr(sch.Fn(OrgData.Fields.Organization_Level), DataRowVersion.Original))
 
                 ' SetAsRoot overrides any parent sent in the row.
                 If newOrgAsRoot.GetValueOrDefault Then
@@ -481,7 +481,7 @@ Public Class Organization
                 ' when SetAsChild is explicitly False.
                 Dim parentOrgLevel As Integer = DoUpdate_ResolveOrgLevel(newParentGuid, newOrgAsChild)
 
-                Dim orgGuid As Guid = DirectCast(dr(sch.Fn(OrgData.Fields.OrganizationGUID)), Guid)
+                Dim orgGuid As Guid = DirectCast(dr(sch.Fn(OrgData.Fields.GUID)), Guid)
 
                 Dim orgDictionary As New Dictionary(Of Guid, Integer)
                 ' Collects every descendant at any depth with its current level. The organization
@@ -490,7 +490,7 @@ Public Class Organization
 
                 ' Both checks report through p_modelState.Exception instead of throwing. They
                 ' leave the row unsaved and skip the closing path sync.
-                If DupeNameExists(newParentGuid, dr(sch.Fn(OrgData.Fields.OrganizationName)).ToString) Then
+                If DupeNameExists(newParentGuid, dr(sch.Fn(OrgData.Fields.Organization_Name)).ToString) Then
                     Dim ex As New Exception("Organization name exists as child in new parent group, must change one of the names before continuing.")
                     p_modelState.Exception = ex
                     Exit Sub
@@ -505,7 +505,7 @@ Public Class Organization
                 End If
 
 
-                dr(sch.Fn(OrgData.Fields.ParentOrganizationGUID)) = GuidHelper.GuidToDbObject(newParentGuid)
+                dr(sch.Fn(OrgData.Fields.ParentGUID)) = GuidHelper.GuidToDbObject(newParentGuid)
                 ' Example: moving a level-4 organization to be a child of a level-1 parent gives 2
                 ' - 4 = -2. The same change is applied to every descendant.
                 Dim orgLevelChange As Integer = parentOrgLevel - currentOrgLevel
@@ -517,14 +517,14 @@ Public Class Organization
                         ' Descendants are updated in the database one at a time here, before the
                         ' organization's own row is saved by MyBase.DoUpdate.
                         ReLevelOrgData(dr, orgDictionary, orgLevelChange)
-                        dr(sch.Fn(OrgData.Fields.OrganizationLevel)) = parentOrgLevel
+                        dr(sch.Fn(OrgData.Fields.Organization_Level)) = parentOrgLevel
                         MyBase.DoUpdate(p_modelState)
                     Else
                         ' Moving down is allowed only when the deepest descendant still fits
                         ' within the defined organization levels.
                         If CheckOrgLevels(orgDictionary, orgLevelChange) Then
                             ReLevelOrgData(dr, orgDictionary, orgLevelChange)
-                            dr(sch.Fn(OrgData.Fields.OrganizationLevel)) = parentOrgLevel
+                            dr(sch.Fn(OrgData.Fields.Organization_Level)) = parentOrgLevel
                             MyBase.DoUpdate(p_modelState)
                         Else
                             Dim ex As New Exception("Need to create new orgaization levels before changing parent")
@@ -593,12 +593,12 @@ Public Class Organization
 
         Dim dbCmdBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         dbCmdBuilder.AddRawSQLText("UPDATE " & sch.TableName)
-        dbCmdBuilder.AddRawSQLText(" SET " & sch.Fn(OrgData.Fields.OrganizationLevel))
+        dbCmdBuilder.AddRawSQLText(" SET " & sch.Fn(OrgData.Fields.Organization_Level))
         ' The change is written into the SQL as an integer literal. A negative change yields
         ' "level+-2", which SQL accepts. Example: level 5 with change -2 becomes 3.
-        dbCmdBuilder.AddRawSQLText("=" & sch.Fn(OrgData.Fields.OrganizationLevel) & "+" & orgLevelChange)
+        dbCmdBuilder.AddRawSQLText("=" & sch.Fn(OrgData.Fields.Organization_Level) & "+" & orgLevelChange)
         dbCmdBuilder.AddRawSQLText(" WHERE ")
-        dbCmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.OrganizationGUID), "=", orgGUID, DbType.Guid)
+        dbCmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.GUID), "=", orgGUID, DbType.Guid)
 
         Dim command As DbCommand = dbCmdBuilder.BuildDbCommand(True)
         dbHelper.DB.ExecuteNonQuery(command)
@@ -640,10 +640,10 @@ Public Class Organization
 
         Dim connection As DbConnection = dbHelper.DB.CreateConnection
         Dim dbCmdBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
-        dbCmdBuilder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.OrganizationName))
+        dbCmdBuilder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.Organization_Name))
         dbCmdBuilder.AddRawSQLText(" FROM " & sch.TableName)
         dbCmdBuilder.AddRawSQLText(" WHERE ")
-        dbCmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.ParentOrganizationGUID), "=", orgGUID, DbType.Guid)
+        dbCmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.ParentGUID), "=", orgGUID, DbType.Guid)
 
         Dim cmdExistence As DbCommand = dbCmdBuilder.BuildDbCommand(True)
 
@@ -677,11 +677,11 @@ Public Class Organization
 
         Dim connection As DbConnection = dbHelper.DB.CreateConnection
         Dim dbCmdBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
-        dbCmdBuilder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.OrganizationGUID) & "," _
-                                    & sch.Fn(OrgData.Fields.OrganizationLevel))
+        dbCmdBuilder.AddRawSQLText("SELECT " & sch.Fn(OrgData.Fields.GUID) & "," _
+                                    & sch.Fn(OrgData.Fields.Organization_Level))
         dbCmdBuilder.AddRawSQLText(" FROM " & sch.TableName)
         dbCmdBuilder.AddRawSQLText(" WHERE ")
-        dbCmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.ParentOrganizationGUID), "=", orgGUID, DbType.Guid)
+        dbCmdBuilder.AddSQLExpression(sch.Fn(OrgData.Fields.ParentGUID), "=", orgGUID, DbType.Guid)
 
         Dim cmdExistence As DbCommand = dbCmdBuilder.BuildDbCommand(True)
 
@@ -735,7 +735,7 @@ Public Class Organization
         Dim resultDS As DataSet = DirectCast(selectState.HashTable("DataSet"), DataSet)
         Dim dt As DataTable = resultDS.Tables(0)
         Dim dr As DataRow = dt.Rows(0)
-        Dim parentLevel As Integer = CInt(dr(sch.Fn(OrgData.Fields.OrganizationLevel)))
+        Dim parentLevel As Integer = CInt(dr(sch.Fn(OrgData.Fields.Organization_Level)))
 
         Return parentLevel
 
@@ -979,8 +979,8 @@ Public Class Organization
                 orgCmd = BuildOrgCommand(rootOrgGuid, True, dbHelper, m_schOrg)
                 radioOrgDT = QueryTable(dbHelper, orgCmd)
 
-                guidOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.OrganizationGUID)).Ordinal
-                nameOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.OrganizationName)).Ordinal
+                guidOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.GUID)).Ordinal
+                nameOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.Organization_Name)).Ordinal
 
 
                 ProcessTable(cmdNumbers, dbHelper, orgCmd, True, radioOrgDT, guidOrdinal, nameOrdinal, TextHeading.Heading1, contentBand)
@@ -1004,8 +1004,8 @@ Public Class Organization
 
             End If
 
-            guidOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.OrganizationGUID)).Ordinal
-            nameOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.OrganizationName)).Ordinal
+            guidOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.GUID)).Ordinal
+            nameOrdinal = radioOrgDT.Columns(m_schOrg.Fn(OrgData.Fields.Organization_Name)).Ordinal
 
 
             ProcessTable(cmdNumbers, dbHelper, orgCmd, True, radioOrgDT, guidOrdinal, nameOrdinal, TextHeading.Heading1, contentBand)
@@ -1171,32 +1171,32 @@ Public Class Organization
 
             Dim daoCmdOrgBuilder As New DAOHelper.DAOCommandBuilder(helper)
             daoCmdOrgBuilder.AddRawSQLText("SELECT ")
-            daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.OrganizationGUID))
+            daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.GUID))
             daoCmdOrgBuilder.AddCommaToSQLText()
-            daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.OrganizationName))
+            daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Name))
             daoCmdOrgBuilder.AddCommaToSQLText()
-            daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.OrganizationLevel))
+            daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Level))
 
 
             daoCmdOrgBuilder.AddRawSQLText(" FROM ")
             daoCmdOrgBuilder.AddRawSQLText(schOrg.TableName)
             daoCmdOrgBuilder.AddRawSQLText(" WHERE ")
             If includeRoot Then
-                daoCmdOrgBuilder.AddSQLExpression(schOrg.Fn(OrgData.Fields.OrganizationGUID), "=", rootOrgGuid, DbType.Guid)
+                daoCmdOrgBuilder.AddSQLExpression(schOrg.Fn(OrgData.Fields.GUID), "=", rootOrgGuid, DbType.Guid)
             Else
                 If rootOrgGuid = Guid.Empty Then
-                    daoCmdOrgBuilder.AddSQLExpression(schOrg.Fn(OrgData.Fields.ParentOrganizationGUID), " IS ", DBNull.Value, DbType.Guid)
+                    daoCmdOrgBuilder.AddSQLExpression(schOrg.Fn(OrgData.Fields.ParentGUID), " IS ", DBNull.Value, DbType.Guid)
                 Else
-                    daoCmdOrgBuilder.AddSQLExpression(schOrg.Fn(OrgData.Fields.ParentOrganizationGUID), "=", rootOrgGuid, DbType.Guid)
+                    daoCmdOrgBuilder.AddSQLExpression(schOrg.Fn(OrgData.Fields.ParentGUID), "=", rootOrgGuid, DbType.Guid)
                 End If
             End If
 
 
             If Not includeRoot Then
                 daoCmdOrgBuilder.AddRawSQLText(" ORDER BY ")
-                daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.OrganizationLevel))
+                daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Level))
                 daoCmdOrgBuilder.AddCommaToSQLText()
-                daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.OrganizationName))
+                daoCmdOrgBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Name))
             End If
 
             Return daoCmdOrgBuilder.BuildDbCommand(True)

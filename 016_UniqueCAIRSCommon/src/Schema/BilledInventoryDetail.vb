@@ -100,6 +100,7 @@ Partial Public Class View
             afields.Add(BilledInventoryDetailSchema.EquipmentServiceBilledOneTime.DBFieldItem(EquipmentServiceBilledOneTime.Fields.Is_Charge_Reimbursable), Fields.Is_Charge_Reimbursable.ToString)
             ' The charge totals of a one-time charge row: it is all usage (its one-time charge), and
             ' it holds no fixed monthly, credit or recurring amount, as with the recurring columns above.
+            ' The recurring part of the union (GetFieldsRecurring) lists the same columns in the same order.
             afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.BasicFixedMRC.ToString, GetType(Decimal)))
             afields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.CustomFixedMRC.ToString, GetType(Decimal)))
             afields.Add(New EquipmentServiceBilledOneTime().DBFieldItem(EquipmentServiceBilledOneTime.Fields.One_Time_Charge), Fields.UsageTotal.ToString)

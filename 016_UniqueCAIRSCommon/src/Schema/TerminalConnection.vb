@@ -46,6 +46,8 @@ Namespace Schema
 			TerminalOutPositionNumber
 			' Named by the client's building terminal details (the building of a new terminal connection).
 			Building_GUID
+			' The connection path of the terminal connection, which 018 ConnectionGroup repoints when it merges paths.
+			PathGUID
 		End Enum
 
 
@@ -70,6 +72,7 @@ Namespace Schema
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalOutCableId.ToString, False, GetType(String), 50, , , , , "The outgoing cable of the terminal."))
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.TerminalOutPositionNumber.ToString, False, GetType(Integer), , , , , , "The outgoing position number of the terminal."))
             m_DbFields.Add(New DBField(Me.TableName, Me.Fields.Building_GUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Blank, Building.GUIDRelationship, , , "The building of the terminal connection (named by the client's building terminal details)."))
+            m_DbFields.Add(New DBField(Me.TableName, Me.Fields.PathGUID.ToString, False, GetType(System.Guid), 0, DbFieldDefault.Blank, , , , "The connection path of the terminal connection."))
 
 
 			Return m_DbFields

@@ -117,6 +117,13 @@ Partial Public Class View
             C.Add(sch.EquipmentServiceBilledRecurring.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Is_Automatic_Adjustment), Fields.Is_Automatic_Adjustment.ToString)
 
             C.Add(sch.EquipmentServiceBilledRecurring.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Is_Charge_Reimbursable), Fields.Is_Charge_Reimbursable.ToString)
+            ' The charge totals of a recurring charge row: its recurring charge is the RC amount; it
+            ' holds no fixed monthly split, usage or credit amount.
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.BasicFixedMRC.ToString, GetType(Decimal)))
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.CustomFixedMRC.ToString, GetType(Decimal)))
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.UsageTotal.ToString, GetType(Decimal)))
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.Credits.ToString, GetType(Decimal)))
+            C.Add(New EquipmentServiceBilledRecurring().DBFieldItem(EquipmentServiceBilledRecurring.Fields.Recurring_Charge), Fields.RCAmount.ToString)
             Return C
         End Function
 

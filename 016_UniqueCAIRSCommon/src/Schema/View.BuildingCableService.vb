@@ -31,6 +31,8 @@ Partial Public Class View
             TerminalGUID
             ConnectionGUID
             SiteName
+            ' The number of paths (services) of the cable, which 018 ConnectionGroup lists by building service.
+            ServiceCount
         End Enum
 #End Region
 
@@ -80,6 +82,7 @@ Partial Public Class View
             m_DbFields.Add(New DBField(ConnectionMultipleTbl.TableName, ConnectionMultipleTbl.Fn(ConnectionMultiple.Fields.TerminalGUID), Fields.TerminalGUID.ToString, GetType(Guid), , DBField.SqlAggregateType.GroupBy))
             ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
             m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.SiteName.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(ConnectionPathTbl.TableName, ConnectionPathTbl.Fn(ConnectionPath.Fields.GUID), Fields.ServiceCount.ToString, GetType(Int32), , DBField.SqlAggregateType.Count))
 
             Return m_DbFields
         End Function

@@ -85,6 +85,12 @@ Partial Public Class View
 				Fields.Total_Calls.ToString(),
 				DBField.SqlAggregateType.Count)
 
+			' The billing period the portal asks for is the bill (018 PortalCallsByCallType filters on it).
+			m_DbFields.Add(
+				New CallRecord().DBFieldItem(CallRecord.Fields.BilledHistoryGUID),
+				Fields.BillingPeriodGUID.ToString(),
+				DBField.SqlAggregateType.Group)
+
 			Return m_DbFields
 		End Function
 

@@ -1,0 +1,54 @@
+Imports Unique.Utilities
+Imports WindowsServiceController
+
+''' <summary>
+''' Two handlers brought into the data layer, reached through the in-process dispatcher as the
+''' client reaches them: the billing account list, and the organisation move (MoveOrgs).
+''' </summary>
+Public Class BillingAccountAndOrganizationHandlerTests
+    Implements IClassFixture(Of DaoTestDatabase)
+
+    Private ReadOnly m_db As DaoTestDatabase
+
+    Public Sub New(db As DaoTestDatabase)
+        m_db = db
+        Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
+        db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
+                        "BillingAccount", "BillingAccountOrgAssoc", "OrgData", "BillingAccountSiteAssoc", "BillingAccountSubscriberAssoc", "SubscriberMain", "BillingAccountList", "OrganizationPath")
+    End Sub
+
+    <Fact>
+    Public Sub BillingAccountListKeyListsTheAccounts()
+        Dim id As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO BillingAccount (GUID, Account_Number, Allow_Call_Charges, Allow_One_Time_Charges, Allow_Recurring_Charges, Account_Type, Mission_Funded, Mail_Delivery_Preference, EMail_Delivery_Preference) VALUES ('" & id.ToString & "', 'ACC-100', 1, 1, 1, 1, 0, 0, 0)")
+        Dim ms As New ModelState("BillingAccount.LIST")
+
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Dim listed As DataTable = DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0)
+        Assert.Equal("ACC-100", listed.Select("GUID = '" & id.ToString & "'").Single()("Account_Number"))
+    End Sub
+
+    <Fact>
+    Public Sub MovingAnOrganizationToTheTopRelevelsItAndEverythingBelowIt()
+        Dim top As Guid = Guid.NewGuid, middle As Guid = Guid.NewGuid, bottom As Guid = Guid.NewGuid
+        Dim org = New Unique.CAIRS.Common.Schema.OrgData
+        Dim key = org.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.GUID), parent = org.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.ParentGUID)
+        Dim name = org.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.Organization_Name), level = org.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.Organization_Level)
+        For Each row In {Tuple.Create(top, "NULL", "Top", 1), Tuple.Create(middle, "'" & top.ToString & "'", "Middle", 2), Tuple.Create(bottom, "'" & middle.ToString & "'", "Bottom", 3)}
+            DaoTestDatabase.Execute(m_db.ConnectionString, String.Format("INSERT INTO {0} ({1}, {2}, {3}, {4}) VALUES ('{5}', {6}, '{7}', {8})", org.TableName, key, parent, name, level, row.Item1, row.Item2, row.Item3, row.Item4))
+        Next
+        Dim ms As New ModelState("Organization.UPDATE.Move")
+        ms.HashTable("GUID") = middle
+        ms.HashTable("NewParentGUID") = Guid.Empty
+
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Assert.Equal(1, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT " & level & " FROM " & org.TableName & " WHERE " & key & " = '" & middle.ToString & "'")))
+        Assert.Equal(2, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT " & level & " FROM " & org.TableName & " WHERE " & key & " = '" & bottom.ToString & "'")))
+        Assert.IsType(Of DBNull)(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT " & parent & " FROM " & org.TableName & " WHERE " & key & " = '" & middle.ToString & "'"))
+    End Sub
+
+End Class
