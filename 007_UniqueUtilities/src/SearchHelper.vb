@@ -22,6 +22,14 @@ Namespace Search
             Return root
         End Function
 
+        ''' <summary>
+        ''' Narrows the search the model holds under the key by the group (018 BillingRun's detail
+        ''' lists): the group is added to a new root over the model's search, as GetNewRootSearchFromModel gives.
+        ''' </summary>
+        Public Shared Sub MergeSearchToModel(ByVal p_modelState As ModelState, ByVal group As Group, ByVal key As String)
+            GetNewRootSearchFromModel(p_modelState, key).AddGroupToSearch(group)
+        End Sub
+
     End Class
 
 End Namespace

@@ -294,11 +294,11 @@ Public Class BillingRun
             New CAIRS.Common.Display.Keys.FundedProgramDynamicBillingFB60.DisplayListGroupByFunded, True)
     End Sub
     ''' <summary>
-    ''' Sums Invoice_Amount of FB60 rows for the parent in GUID; the FV50 total works the same way.
+    ''' Sums the account charges (Pending_Account_Charges) of FB60 rows for the parent in GUID; the FV50 total works the same way.
     ''' </summary>
     Private Sub TotalFB60(ByVal p_modelState As Utilities.ModelState)
         Dim list As New CAIRS.Common.Display.Keys.FundedProgramDynamicBillingFB60.DisplayList
-        Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodFB60.Fields.Invoice_Amount)
+        Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodFB60.Fields.Pending_Account_Charges)
         LoadTotalFromSummary(p_modelState, list, sumField)
     End Sub
 
@@ -321,7 +321,7 @@ Public Class BillingRun
     End Sub
     Private Sub TotalFV50(ByVal p_modelState As Utilities.ModelState)
         Dim list As New CAIRS.Common.Display.Keys.FundedProgramDynamicBillingFV50.DisplayList
-        Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodFV50.Fields.Invoice_Amount)
+        Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodFV50.Fields.Pending_Account_Charges)
         LoadTotalFromSummary(p_modelState, list, sumField)
     End Sub
 
@@ -384,7 +384,7 @@ Public Class BillingRun
         ' stops here.
         If assoc Is Nothing Then Throw New ApplicationException("The Default Account for this fiscal year is not associated with a funded program. Please correct this problem before running a bill.")
 
-        If runDto.BillingRunType = Unique.DTO.Table.BillingPeriodRun.BillingRunType.Bill Then
+        If runDto.BillingRunType = Unique.DTO.Table.BillingPeriodRun.BillingRunType.Standard Then
             Dim billingRunsWithErrors As List(Of Unique.Framework.Billing.Dynamic.Warnings.BillingRunInfo) = GetBillingRunsWithErrors(runDto)
             ' Any previously released run in the fiscal year blocks a bill, and the message lists
             ' each of them.
@@ -428,7 +428,7 @@ Public Class BillingRun
         Dim sql As CoreBase.Root.DAOCore.ICommandBuilder = mgr.CreateCommandBuilder()
         Dim qry As New QuerySchema
         sql.AppendRaw($" SELECT {qry.schInv.Fn(Common.Schema.VendorInvoice.Fields.Payment_Terms, True)}, {qry.schInv.Fn(Common.Schema.VendorInvoice.Fields.Invoice_Date, True)},")
-        sql.AppendRaw($" {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.InvoiceNumber, True)}, {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.Creation_Date, True)}")
+        sql.AppendRaw($" {qry.schInv.Fn(Common.Schema.VendorInvoice.Fields.Invoice_Number, True)} AS InvoiceNumber, {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.Creation_Date, True)}, {qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.Billing_Run_Type, True)}")
         sql.AppendRaw($" FROM {qry.schBillPeriod.TableName} ")
         Call GetJoinsForErrorCheck(sql)
         Call GetCrossApplyForErrorCheck(sql)
@@ -445,7 +445,7 @@ Public Class BillingRun
                          qry.schBillRun.TableName, qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.BillingPeriodGUID), False, Nothing, False)
         ' A left join, so runs with no selected invoice still appear, with NULL payment terms and
         ' invoice date.
-        sql.AddLeftOuterJoin(qry.schBillRun.TableName, qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.SelectedInvoiceGUID),
+        sql.AddLeftOuterJoin(qry.schBillRun.TableName, qry.schBillRun.Fn(Common.Schema.BillingPeriodRun.Fields.VendorInvoiceGUID),
                              qry.schInv.TableName, qry.schInv.Fn(Common.Schema.VendorInvoice.Fields.GUID), False, Nothing, False)
     End Sub
     Private Sub GetCrossApplyForErrorCheck(ByVal sql As CoreBase.Root.DAOCore.ICommandBuilder)
@@ -596,10 +596,10 @@ Public Class BillingRun
             Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Call_Record
                 ListAggregateDetail_CallRecord(build)
 
-            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Invoice_Discrepancy
+            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Discrepancy
                 ListAggregateDetail_Discrepancy(build)
 
-            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Call_Charge
+            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Charge
                 ListAggregateDetail_CallCharges(build)
 
             Case Else
@@ -654,7 +654,7 @@ Public Class BillingRun
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.BillingAccountGUID), args.Aggregate.BillingAccountGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.OrganizationGUID), args.Aggregate.OrganizationGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.SiteGUID), args.Aggregate.SiteGUID))
-        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.TypeofServiceLevelGUID), args.Aggregate.TypeOfServiceGUID))
+        grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.TypeOfServiceGUID), args.Aggregate.TypeOfServiceGUID))
         grp.Items.Add(Me.NewGuidSearch(list.SchemaRef.Fn(Common.Schema.BillingPeriodImportedCalls.Fields.CustomerCodeGUID), args.Aggregate.CustomerCodeGUID))
         Utilities.Search.Helper.MergeSearchToModel(args.ModelState, grp, "SearchController_SearchGroup")
 
@@ -748,8 +748,8 @@ Public Class BillingRun
         If billingRunDto.BillingRunType = Unique.DTO.Table.BillingPeriodRun.BillingRunType.CostTransfer Then
             Dim list As New CAIRS.Common.Display.Keys.BillingRun.DisplayListRelatedCostTransferInvoices
             Dim lstFields As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
-            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Transfer_USD_Amount), Utilities.SQLAggregateFunction.SUM))
-            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Cost_Assessed_USD_Amount), Utilities.SQLAggregateFunction.SUM))
+            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Discrepancy_Transfer_Amount), Utilities.SQLAggregateFunction.SUM))
+            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Total_Invoice_Amount), Utilities.SQLAggregateFunction.SUM))
 
             Dim ds As DataSet = LoadTotalFromSummary(p_modelState, list, lstFields)
             Dim cost As Decimal = GetCostFromFirstDataSetRow(ds, 0)
@@ -759,8 +759,8 @@ Public Class BillingRun
         Else
             Dim list As New CAIRS.Common.Display.Keys.BillingRun.DisplayListInvoiceDiscrepanciesByRun
             Dim lstFields As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
-            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Transfer_USD_Amount), Utilities.SQLAggregateFunction.SUM))
-            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Cost_Assessed_USD_Amount), Utilities.SQLAggregateFunction.SUM))
+            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Discrepancy_Transfer_Amount), Utilities.SQLAggregateFunction.SUM))
+            lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.BillingPeriodInvoice.Fields.Total_Invoice_Amount), Utilities.SQLAggregateFunction.SUM))
 
             Dim ds As DataSet = LoadTotalFromSummary(p_modelState, list, lstFields)
             Dim cost As Decimal = GetCostFromFirstDataSetRow(ds, 0)
@@ -793,7 +793,7 @@ Public Class BillingRun
         Select Case costType
             Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Call_Record
                 DoList(p_modelState, New CAIRS.Common.Display.Keys.BillingPeriodCallTransfer.DisplayList, True)
-            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Call_Charge
+            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Charge
                 DoList(p_modelState, New CAIRS.Common.Display.Keys.BillingPeriodCallChargeTransfer.DisplayList, True)
             Case Else
                 ThrowCostTypeNotImplemented(costType)
@@ -808,14 +808,14 @@ Public Class BillingRun
             Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Call_Record
                 Dim list = New Unique.CAIRS.Common.Display.Keys.BillingPeriodCallTransfer.DisplayList
                 Dim lstFields As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
-                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallTransfer.Fields.CallUSDCost), Utilities.SQLAggregateFunction.SUM))
-                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallTransfer.Fields.CostAssessedUSDCost), Utilities.SQLAggregateFunction.SUM))
+                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallTransfer.Fields.Transfer_From_Total_Amount), Utilities.SQLAggregateFunction.SUM))
+                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallTransfer.Fields.Transfer_To_Total_Amount), Utilities.SQLAggregateFunction.SUM))
                 LoadTotalFromSummary(p_modelState, list, lstFields)
-            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Call_Charge
+            Case Unique.DTO.Table.BillingPeriodAggregate.CostType.Charge
                 Dim list = New Unique.CAIRS.Common.Display.Keys.BillingPeriodCallChargeTransfer.DisplayList
                 Dim lstFields As New List(Of CoreBase.Root.DAOCore.DAODataCommand.ISelectField)
-                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallChargeTransfer.Fields.CallUSDCost), Utilities.SQLAggregateFunction.SUM))
-                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallChargeTransfer.Fields.CostAssessedUSDCost), Utilities.SQLAggregateFunction.SUM))
+                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallChargeTransfer.Fields.Transfer_From_Total_Amount), Utilities.SQLAggregateFunction.SUM))
+                lstFields.Add(CoreBase.Root.DAOCore.DAODataCommand.SelectField.CreateMatching(list.SchemaRef.Fn(Common.Schema.View.DynamicBillingCallChargeTransfer.Fields.Transfer_To_Total_Amount), Utilities.SQLAggregateFunction.SUM))
                 LoadTotalFromSummary(p_modelState, list, lstFields)
             Case Else
                 ThrowCostTypeNotImplemented(costType)

@@ -194,6 +194,10 @@ Partial Public Class BillingPeriodRun
         Billing_Run_Misc_9
         Billing_Run_Misc_10
         Global_Report_Process_Date
+        ' The billing dates of the run and whether it was released (from Release_Date), which 018 BillingRun shows and checks.
+        BillingStartDate
+        BillingEndDate
+        PreviouslyReleased
     End Enum
 
     Public Sub New()
@@ -261,6 +265,12 @@ Partial Public Class BillingPeriodRun
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Billing_Run_Misc_10.ToString(), False, GetType(String), 255, Utilities.DbFieldDefault.CurrentDate, p_fieldDescription:="Extra information related to the Billing Run record."))
         m_DbFields.Add(New Utilities.DBField(TableName, Fields.Global_Report_Process_Date.ToString(), False, GetType(DateTime), 0, Utilities.DbFieldDefault.CurrentDate _
        , p_fieldDescription:="The date and time that global Report had file created on server and email attempted."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.BillingStartDate.ToString(), False, GetType(DateTime), p_fieldDescription:="The first day this billing run bills."))
+        m_DbFields.Add(New Utilities.DBField(TableName, Fields.BillingEndDate.ToString(), False, GetType(DateTime), p_fieldDescription:="The last day this billing run bills."))
+        ' Computed: a run is previously released once it has a release date.
+        Dim previouslyReleased As New Utilities.DBField(TableName, Fields.PreviouslyReleased.ToString(), False, GetType(Boolean), p_fieldDescription:="Whether this billing run was released.")
+        previouslyReleased.Formula = "(CONVERT([bit],case when [" & Fields.Release_Date.ToString() & "] IS NULL then (0) else (1) end,(0)))"
+        m_DbFields.Add(previouslyReleased)
 
 
         Return m_DbFields

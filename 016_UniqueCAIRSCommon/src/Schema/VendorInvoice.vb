@@ -70,6 +70,8 @@ Namespace Schema
             Miscellaneous_Invoice_Information_13
             Miscellaneous_Invoice_Information_14
             Miscellaneous_Invoice_Information_15
+            ' The payment terms of the invoice, which 018 BillingRun lists with the runs that block a bill.
+            Payment_Terms
             Miscellaneous_Invoice_State_1
             Miscellaneous_Invoice_State_2
             Miscellaneous_Invoice_State_3
@@ -110,6 +112,7 @@ Namespace Schema
                 .Add(New DBField(TableName, Fields.VendorGUID.ToString, True, GetType(Guid), , DbFieldDefault.DBNull, Vendor.GUIDRelationship, , , "The vendor that the invoice is from."))
 
                 .Add(New DBField(TableName, Fields.Invoice_Number.ToString, True, GetType(String), 250, DbFieldDefault.DBNull, , , , "The invoice number."))
+                .Add(New DBField(TableName, Fields.Payment_Terms.ToString, False, GetType(String), 250, DbFieldDefault.DBNull, , , , "The payment terms of the invoice."))
                 .Add(New DBField(TableName, Fields.VendorInvoiceStatusGUID.ToString, Nothing, GetType(Guid), , DbFieldDefault.DBNull, , , , "Relates to the status of the invoice."))
                 .Add(New DBField(TableName, Fields.Invoice_Date.ToString, True, GetType(DateTime), , DbFieldDefault.DBNull, , , , "The invoice date."))
                 .Add(New DBField(TableName, Fields.Payment_Due_Date.ToString, True, GetType(DateTime), , DbFieldDefault.DBNull, , , , "The date the the invoice is due."))

@@ -154,6 +154,8 @@ Namespace Binding.ADONet
             PhoneNumber
             TimeDuration
             DecimalData
+            ' Named by 018 BillingRun: a date and time shown in the user's local time.
+            LocalizeDateTime
         End Enum
 
         ''' <summary>

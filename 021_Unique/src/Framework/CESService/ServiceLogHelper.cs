@@ -29,6 +29,14 @@ namespace Unique.Framework.CESService
         }
 
         /// <summary>
+        /// A log of no configured service (018 BillingRun's rollbacks, which run outside the service).
+        /// </summary>
+        public ServiceLogHelper()
+            : this((string)null)
+        {
+        }
+
+        /// <summary>
         /// The service whose Service_Action_Name is processName.
         /// </summary>
         public ServiceLogHelper(string processName)

@@ -10,5 +10,11 @@ namespace Unique.DTO.Table.BillingPeriodAggregate
 		Cost_Transfer_Charge = 2,
 		Cost_Transfer_Refund = 3,
 		Cost_Transfer_Summary = 4,
+		// The kinds of imported call 018 BillingRun lists by (new items, credits, IMEI changes) and
+		// the system calls it has no list for; the next free values.
+		New_Item = 5,
+		Credit = 6,
+		IMEI_Change = 7,
+		System_Call = 8,
 	}
 }
