@@ -61,7 +61,7 @@ Public Class DefaultAccount
     ''' added.
     ''' </summary>
     Private Sub LoadCustomerCodeDropdown(p_modelState As ModelState, defaultGuid As Guid)
-        Dim oldestModifiedFirstSort = New List(Of CoreBase.Root.DAOCore.DAODataCommand.SortItem) From {New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Table.BillingCustomerCode.Fields.Customer_Code.ToString)}
+        Dim oldestModifiedFirstSort = New List(Of CoreBase.Root.DAOCore.DAODataCommand.SortItem) From {New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Unique.CAIRS.Common.Schema.BillingCustomerCode.Fields.Customer_Code.ToString)}
         Dim CustomerCodeList = CoreBase.Root.DAOCore.DAODataCommand.CommonQuery(Of Table.BillingCustomerCode.DTOBasic).List(oldestModifiedFirstSort)
         Dim stringList As New List(Of String)(CustomerCodeList.Count)
 
@@ -83,7 +83,7 @@ Public Class DefaultAccount
         ' GUIDs.
         stringList.Add(String.Empty)
         Dim argsBase = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists
-        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Table.Site.Fields.Site.ToString()))
+        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Unique.CAIRS.Common.Schema.Site.Fields.Site.ToString()))
 
         Using c1 As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of Table.Site.DTOBasic)(argsBase)
             ' Rows are streamed through a reader. The reader is disposed before the command that
@@ -106,7 +106,7 @@ Public Class DefaultAccount
         Dim stringList As New List(Of String)
         stringList.Add(String.Empty)
         Dim argsBase = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists
-        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Table.ProfileMain.Fields.Profile_Name.ToString()))
+        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Unique.DTO.Table.ProfileMain.SchemaDef.FdProfileName))
 
         Using c1 As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of Table.ProfileMain.DTOBasic)(argsBase)
             Using reader = c1.LoadReadManager
@@ -127,7 +127,7 @@ Public Class DefaultAccount
         Dim stringList As New List(Of String)
         stringList.Add(String.Empty)
         Dim argsBase = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists
-        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Table.OrgData.Fields.Organization_Path.ToString()))
+        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Unique.CAIRS.Common.Schema.OrgData.Fields.Organization_Path.ToString()))
 
         Using c1 As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of Table.OrgData.DTOBasic)(argsBase)
             Using reader = c1.LoadReadManager
@@ -148,7 +148,7 @@ Public Class DefaultAccount
         Dim stringList As New List(Of String)
         stringList.Add(String.Empty)
         Dim argsBase = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists
-        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Table.BillingAccount.Fields.Account_Number.ToString()))
+        argsBase.OrderByDefaultList.Add(New CoreBase.Root.DAOCore.DAODataCommand.SortItem(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number.ToString()))
 
         Using c1 As New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of Table.BillingAccount.DTOBasic)(argsBase)
             Using reader = c1.LoadReadManager
@@ -187,25 +187,25 @@ Public Class DefaultAccount
     End Sub
 
     Private Sub UpdateDefaultCustomerCode(p_modelState As ModelState)
-        UpdateGeneric(Of Table.BillingCustomerCode.DTOBasic)(p_modelState, Table.BillingCustomerCode.Fields.Customer_Code.ToString)
+        UpdateGeneric(Of Table.BillingCustomerCode.DTOBasic)(p_modelState, Unique.CAIRS.Common.Schema.BillingCustomerCode.Fields.Customer_Code.ToString)
     End Sub
 
     Private Sub UpdateDefaultSite(p_modelState As ModelState)
-        UpdateGeneric(Of Table.Site.DTOBasic)(p_modelState, Table.Site.Fields.Site.ToString)
+        UpdateGeneric(Of Table.Site.DTOBasic)(p_modelState, Unique.CAIRS.Common.Schema.Site.Fields.Site.ToString)
     End Sub
 
     Private Sub UpdateDefaultProfile(p_modelState As ModelState)
-        UpdateGeneric(Of Table.ProfileMain.DTOBasic)(p_modelState, Table.ProfileMain.Fields.Profile_Name.ToString)
+        UpdateGeneric(Of Table.ProfileMain.DTOBasic)(p_modelState, Unique.DTO.Table.ProfileMain.SchemaDef.FdProfileName)
     End Sub
 
 
     Private Sub UpdateDefaultOrganization(p_modelState As ModelState)
         ' Saving uses the OrgData DTOCustom type, while the dropdown loads DTOBasic.
-        UpdateGeneric(Of Table.OrgData.DTOCustom)(p_modelState, Table.OrgData.Fields.Organization_Path.ToString)
+        UpdateGeneric(Of Table.OrgData.DTOCustom)(p_modelState, Unique.CAIRS.Common.Schema.OrgData.Fields.Organization_Path.ToString)
     End Sub
 
     Private Sub UpdateDefaultAccount(p_modelState As ModelState)
-        UpdateGeneric(Of Table.BillingAccount.DTOBasic)(p_modelState, Table.BillingAccount.Fields.Account_Number.ToString)
+        UpdateGeneric(Of Table.BillingAccount.DTOBasic)(p_modelState, Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number.ToString)
     End Sub
 
     ''' <summary>

@@ -98,9 +98,9 @@ Public Class GeneralTask
         WHERE ", _
     schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.ExternalOrderGuid, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.SiteGUID, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, True), _
     schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.AssociatedOrderNumber, True), schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.AssociatedSite, True), schema.ActiveAccounts_AccountGuid, schema.AccountGuid, _
-    schema.generalTaskMain.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBillingAcctGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.BillingAcctGUID, True), schema.AccountGuid _
+    schema.generalTaskMain.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBillingAcctGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.GUID, True), schema.AccountGuid _
     , schema.BilledAss.TableName, schema.BilledAssAccnt.TableName, schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssignmentGUID, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssBAGuid, True) _
-     , schema.BillingAccount.TableName, schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssBillAfterGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.BillingAcctGUID, True), schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBAType, True), Convert.ToInt32(BilledAssignmentType.CustomerBilling) _
+     , schema.BillingAccount.TableName, schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssBillAfterGuid, True), schema.BillingAccount.Fn(CairsSchema.BillingAccount.Fields.GUID, True), schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBAType, True), Convert.ToInt32(BilledAssignmentType.CustomerBilling) _
      , schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssBAType, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctsAssEntityGuid, True), schema.BilledAssAccnt.Fn(CairsSchema.BilledAssignmentAccounts.Fields.BilledAssAcctAverable, True) _
      , schema.BilledAss.Fn(CairsSchema.BilledAssignment.Fields.BilledAssCustRequestServDate, True), schema.ActiveAccounts, schema.generalTaskMain.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, True), schema.ActiveAccountsItem_Number_or_Name))
     ' Only tasks whose external order matches the GUID in the model state are listed. That value
@@ -147,7 +147,7 @@ Public Class GeneralTask
     For Each row In primaryDataTable.Rows
       Dim primaryValue As String = StringManip.ObjectToString(row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, False)))
       If primaryValue = String.Empty OrElse primaryValue = "Automatic By Setting" Then
-        Dim generateNumber As String = StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.GeneralTask)
+        Dim generateNumber As String = StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.General_Task)
         row(schema.Fn(CairsSchema.GeneralTaskMain.Fields.Priority_Number, False)) = generateNumber
       End If
 
@@ -166,7 +166,7 @@ Public Class GeneralTask
   Protected Overrides Sub DoInsertBegin(p_modelState As ModelState)
     ' The flag is stored under the same text that DoInsert replaces as a placeholder, and before
     ' the base begin step runs.
-    Dim autoVer As Boolean = StandardActions.IsAutoNumberEnabled(DTO.Table.AutoNumberSchema.Component.GeneralTask)
+    Dim autoVer As Boolean = StandardActions.IsAutoNumberEnabled(DTO.Table.AutoNumberSchema.Component.General_Task)
     p_modelState.HashTable("Automatic By Setting") = autoVer
 
     MyBase.DoInsertBegin(p_modelState)
@@ -207,7 +207,7 @@ Public Class GeneralTaskStatus
       .Displays.InsertUpdate = "GeneralTaskStatus.InsertUpdate"
       .Displays.ListClass = New Cairs.Common.Display.Keys.GeneralTaskStatus.DisplayList
       ' BilledAssignment settings 
-      .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskStatus.Fields.Status, False)
+      .BilledAssignmentPrimaryNameField = schema.Fn(CairsSchema.GeneralTaskStatus.Fields.General_Task_Status, False)
     End With
     Return HelperSettings
   End Function 'Settings

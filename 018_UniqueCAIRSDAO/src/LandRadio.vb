@@ -151,10 +151,9 @@ Public Class LandRadio : Inherits DAOBase
                 GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
                 ))
 
-        cmd = build.BuildDbCommand(AddReturnToList:=True)
-        ' The timeout comes from the equipment status display builder, so changing it there
-        ' also changes the limit for this query.
-        cmd.CommandTimeout = Common.Display.TblEquipmentStatus.DisplayBuilder.CommandTimeout
+        cmd = build.BuildDbCommand(True)
+        ' The timeout is the display builder's, as for the other list queries.
+        cmd.CommandTimeout = DisplayBuilder.CommandTimeout
         Dim ds As DataSet = helper.DB.ExecuteDataSet(cmd)
         ' Consumers of "DataSet" find the first table under the land radio table name.
         ds.Tables(0).TableName = s.LandRad.TableName

@@ -46,6 +46,10 @@ Namespace Schema
             'SWO.218
             Vendor_Award_Date
             Delivery_Date
+            ' The work order the task was opened from, its number and its site, by which 018 GeneralTask lists the tasks for a new work order.
+            ExternalOrderGuid
+            AssociatedOrderNumber
+            AssociatedSite
         End Enum
 
         ''' <summary>
@@ -116,6 +120,9 @@ Namespace Schema
             'SWO.218
             m_DbFields.Add(New DBField(Me.TableName, Fields.Vendor_Award_Date.ToString(), False, System.Type.GetType("System.DateTime"), , DbFieldDefault.Zeroes, , , , ""))
             m_DbFields.Add(New DBField(Me.TableName, Fields.Delivery_Date.ToString(), False, System.Type.GetType("System.DateTime"), , DbFieldDefault.Zeroes, , , , ""))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.ExternalOrderGuid.ToString(), False, GetType(Guid), , DbFieldDefault.Zeroes, , , , "The work order this task was opened from."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.AssociatedOrderNumber.ToString(), False, GetType(String), 50, DbFieldDefault.EmptyString, , , , "The number of the work order this task was opened from."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.AssociatedSite.ToString(), False, GetType(String), 100, DbFieldDefault.EmptyString, , , , "The site of the work order this task was opened from."))
 
             Return m_DbFields
         End Function

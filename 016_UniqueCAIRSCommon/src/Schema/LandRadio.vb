@@ -43,6 +43,12 @@ Partial Public Class LandRadio
 		Radio_Misc_3
 		Radio_Misc_4
 		Radio_Misc_5
+		' The radio's name, vendor, ACF and position, which 018 LandRadio names the radio by and reads for a new work order.
+		Name
+		VendorName
+		ACF
+		Latitude
+		Longitude
 	End Enum
 	Public Function GetMetaProperties() As MetaSchemaProperties Implements IClsDataDefinition.GetMetaProperties
 		GetMetaProperties = New MetaSchemaProperties
@@ -109,6 +115,11 @@ Partial Public Class LandRadio
 		m_DbFields.Add(New DBField(TableName, Fields.Radio_Misc_3.ToString, False, GetType(String), 150))
 		m_DbFields.Add(New DBField(TableName, Fields.Radio_Misc_4.ToString, False, GetType(String), 150))
 		m_DbFields.Add(New DBField(TableName, Fields.Radio_Misc_5.ToString, False, GetType(String), 150))
+		m_DbFields.Add(New DBField(TableName, Fields.Name.ToString, False, GetType(String), 150, , , , , "The name of the radio."))
+		m_DbFields.Add(New DBField(TableName, Fields.VendorName.ToString, False, GetType(String), 150, , , , , "The vendor of the radio."))
+		m_DbFields.Add(New DBField(TableName, Fields.ACF.ToString, False, GetType(String), 50, , , , , "The ACF of the radio."))
+		m_DbFields.Add(New DBField(TableName, Fields.Latitude.ToString, False, GetType(Decimal), , , , , , "The latitude of the radio."))
+		m_DbFields.Add(New DBField(TableName, Fields.Longitude.ToString, False, GetType(Decimal), , , , , , "The longitude of the radio."))
 		Return m_DbFields
 	End Function
 
