@@ -24,7 +24,7 @@ Public Class CustomerCodeNoticeMain
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim asHelper As New DAOBaseHelper(New Actions.CustomerCodeNoticeMain, "Customer Code Notice Templates")
-        asHelper.PrimarySortField = SchemaFields.CustomerCodeNoticeMain.NoticeName.ToString()
+        asHelper.PrimarySortField = Schema.CustomerCodeNoticeMain.Fields.Notice_Name.ToString()
         asHelper.SourceSchema = New Schema.CustomerCodeNoticeMain
 
         asHelper.Displays.InsertUpdate = "CustomerCodeNoticeMain.List"
@@ -67,9 +67,9 @@ Public Class CustomerCodeNoticeMain
         ' Only the setting path fills CC and BCC. On the subscriber path they stay Nothing and are
         ' stored that way.
         If useEmailTOList Then
-            sendTO = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.EmailSentToList(customerCodeGUID, EmailSendToTypes.sent_to, Unique.DTO.Table.CustomerCodeEmailSendTo.EmailType.Funding_Request)
-            CC = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.EmailSentToList(customerCodeGUID, EmailSendToTypes.CC, Unique.DTO.Table.CustomerCodeEmailSendTo.EmailType.Funding_Request)
-            BCC = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.EmailSentToList(customerCodeGUID, EmailSendToTypes.BCC, Unique.DTO.Table.CustomerCodeEmailSendTo.EmailType.Funding_Request)
+            sendTO = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.EmailSentToList(customerCodeGUID, EmailSendToTypes.sent_to, Unique.DTO.Table.CustomerCodeEmailSendTo.EmailType.Funding)
+            CC = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.EmailSentToList(customerCodeGUID, EmailSendToTypes.CC, Unique.DTO.Table.CustomerCodeEmailSendTo.EmailType.Funding)
+            BCC = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.EmailSentToList(customerCodeGUID, EmailSendToTypes.BCC, Unique.DTO.Table.CustomerCodeEmailSendTo.EmailType.Funding)
         Else
             sendTO = Unique.Framework.Email.Data.GetEmailSendToListByCustomerCodeAndTypes.TCOSubscriberEmails(customerCodeGUID)
         End If

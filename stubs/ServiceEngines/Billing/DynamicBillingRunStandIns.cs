@@ -1,5 +1,6 @@
-// Stand-ins for the parts of the dynamic billing engine that 018's BillingRun reaches in a line: the
-// billing report templates (Report.StandardActions.LoadReportTemplate), the run warnings that
+// Stand-ins for the parts of the dynamic billing engine that 018's BillingRun and
+// CustomerCodeNoticeMain reach in a line: the billing report templates and the funding report
+// export (Report.StandardActions.LoadReportTemplate, Report.BuildExcelReport), the run warnings that
 // check a run's computed bill (Warnings.BillingWarnings) and the rollback of a billing period
 // (Rollback.RollbackBillPeriodManager). No part holds the engine; these classes do no work.
 using System;
@@ -20,6 +21,21 @@ namespace Unique.Framework.Billing.Dynamic.Report
         public static void LoadReportTemplate(ModelState p_modelState)
         {
             p_modelState.Exception = new UniqueException("The dynamic billing report templates are not part of this build.");
+        }
+    }
+
+    /// <summary>
+    /// Stand-in: the dynamic funding report export (018 CustomerCodeNoticeMain's attachment) is
+    /// not part of this build.
+    /// </summary>
+    public static class BuildExcelReport
+    {
+        /// <summary>
+        /// Exports nothing: no attachment (null, and the file name stays as given).
+        /// </summary>
+        public static byte[] ExportDynamicFundingData(Unique.Framework.Security.Model.UserPrivileges p_user, Guid customerCodeGuid, ref string fileName)
+        {
+            return null;
         }
     }
 }
