@@ -246,19 +246,19 @@ Public Class BillingRun
         Dim col As DataColumn
 
         'COST TRANSFER START
-        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.CreationDate))
+        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.Creation_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
-        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.FinalizeDate))
+        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.Available_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
-        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.ReleaseDate))
+        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.Release_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
-        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.BillingEndDate))
+        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.Billing_End_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
-        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.BillingStartDate))
+        col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.Billing_Start_Date))
         Common.Display.Properties.ColumnDataFormat(col) = CoreBase.Binding.ADONet.Properties.DataFormat.LocalizeDateTime
 
         col = dt.Columns(sch.Fn(Common.Schema.View.BillingRunMenuListView.Fields.InvoiceDate))

@@ -85,6 +85,9 @@ Partial Public Class View
                         Fields.Billing_Run_Misc_10.ToString)
             retFields.Add(q.BillingRun(Schema.BillingPeriodRun.Fields.Global_Report_Process_Date),
                        Fields.Global_Report_Process_Date.ToString)
+            ' The run's invoice date and payment due date, which 018 BillingRun shows in local time.
+            retFields.Add(q.Invoice(Schema.BillingPeriodInvoice.Fields.Invoice_Date), Fields.InvoiceDate.ToString)
+            retFields.Add(q.Invoice(Schema.BillingPeriodInvoice.Fields.Payment_Due_Date), Fields.DueDate.ToString)
             Return retFields
 
         End Function
