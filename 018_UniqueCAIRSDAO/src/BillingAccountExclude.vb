@@ -30,7 +30,7 @@ Public Class BillingAccountExcludeCallTypes
 
         m_actionClass = New Common.Actions.BillingAccountExcludeCallTypes
 
-        Dim dh As New DAOBaseHelper(m_actionClass, m_actionClass.UserDescription) With {
+        Dim dh As New DAOBaseHelper(m_actionClass, "Billing Account Exclude Call Types") With {
             .SourceSchema = New Common.Schema.BillingAccountExcludeCallTypes,
             .ParentGuidFieldName = Common.Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID.ToString
             }
@@ -379,10 +379,10 @@ Public Class BulkAssignedAccountChange
 
         ' ExecuteScalar reads only the first row. That makes the descending RequestDate order
         ' essential, or an older status could decide whether a new request is queued.
-        daoCmdBuilder.AddRawSQLText("SELECT " & schTab.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.RequestStatus, True) & " FROM " & "BilledAssignmentAccountsReassignRequest")
+        daoCmdBuilder.AddRawSQLText("SELECT " & schTab.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.Status, True) & " FROM " & "BilledAssignmentAccountsReassignRequest")
         daoCmdBuilder.AddRawSQLText(" WHERE ")
-        daoCmdBuilder.AddSQLExpression(schTab.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.SearchParameters), "=", reassignParameters, DbType.String)
-        daoCmdBuilder.AddRawSQLText(" ORDER BY " & schTab.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.RequestDate, True))
+        daoCmdBuilder.AddSQLExpression(schTab.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.Reassign_Parameters), "=", reassignParameters, DbType.String)
+        daoCmdBuilder.AddRawSQLText(" ORDER BY " & schTab.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.Date_time, True))
         daoCmdBuilder.AddRawSQLText(" DESC ")
 
         Return daoCmdBuilder.BuildDbCommand()
@@ -407,18 +407,18 @@ Public Class BulkAssignedAccountChange
         Dim dr As DataRow = dt.NewRow
 
         dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.GUID)) = Guid.NewGuid
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.SearchParameters)) = reassignParameters
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.RequestStatus)) = CType(Unique.CAIRS.Common.Schema.BilledAssignmentAccountsReassignRequest.Status.Queued, Byte)
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.ChargeType)) = chargeType
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.Site_GUID)) = Utilities.GuidHelper.GuidToDbObject(siteGUID)
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.SubscriberGUID)) = Utilities.GuidHelper.GuidToDbObject(subscriberGUID)
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.OrgGUID)) = Utilities.GuidHelper.GuidToDbObject(orgGUID)
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.BillingAccountGuid)) = Utilities.GuidHelper.GuidToDbObject(billingAccountGUID)
-        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.StartDate)) = billingStartDate
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.Reassign_Parameters)) = reassignParameters
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.Status)) = CType(Unique.CAIRS.Common.Schema.BilledAssignmentAccountsReassignRequest.Status.Queued, Byte)
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.NewChargeType)) = chargeType
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.NewSiteGUID)) = Utilities.GuidHelper.GuidToDbObject(siteGUID)
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.NewSubscriberGUID)) = Utilities.GuidHelper.GuidToDbObject(subscriberGUID)
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.NewOrganizationGUID)) = Utilities.GuidHelper.GuidToDbObject(orgGUID)
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.NewBillingAccountGUID)) = Utilities.GuidHelper.GuidToDbObject(billingAccountGUID)
+        dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.New_Billing_Start_Date)) = billingStartDate
         ' CDate of a missing value gives the default Date, and this test treats that as no end
         ' date. StopDate is then left unset on the new row.
         If billingEndDate <> Nothing Then
-            dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.StopDate)) = billingEndDate
+            dr(schBilledAssignmentAccountsReassignRequest.Fn(Common.Schema.BilledAssignmentAccountsReassignRequest.Fields.New_Billing_End_Date)) = billingEndDate
         End If
 
         dt.Rows.Add(dr)

@@ -44,6 +44,14 @@ Namespace Schema
             m_DbFields.Add(New DBField(TableName, Fields.Recurring_Charges_Tab_Delimited.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank))
             m_DbFields.Add(New DBField(TableName, Fields.Report_To_Xml.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank))
             m_DbFields.Add(New DBField(TableName, Fields.Combined_Detail_XLS.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank))
+            m_DbFields.Add(New DBField(TableName, Fields.ReadAccount.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may read the account report."))
+            m_DbFields.Add(New DBField(TableName, Fields.WriteAccount.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may change the account report."))
+            m_DbFields.Add(New DBField(TableName, Fields.ReadBilling.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may read the billing report."))
+            m_DbFields.Add(New DBField(TableName, Fields.WriteBilling.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may change the billing report."))
+            m_DbFields.Add(New DBField(TableName, Fields.ReadSummary.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may read the summary report."))
+            m_DbFields.Add(New DBField(TableName, Fields.WriteSummary.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may change the summary report."))
+            m_DbFields.Add(New DBField(TableName, Fields.ReadItems.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may read the items report."))
+            m_DbFields.Add(New DBField(TableName, Fields.WriteItems.ToString, False, GetType(Boolean), 0, DbFieldDefault.ProgramControlOrBlank, , , , "Whether the user may change the items report."))
 
             GetFields_AddAdditionalFields(m_DbFields)
             Return m_DbFields
@@ -128,6 +136,15 @@ Namespace Schema
             Recurring_Charges_Tab_Delimited
             Report_To_Xml
             Combined_Detail_XLS
+            ' Whether the report sections (account, billing, summary, items) may be read and changed, which 018 BillingAccountExclude copies from the system preference to an account's.
+            ReadAccount
+            WriteAccount
+            ReadBilling
+            WriteBilling
+            ReadSummary
+            WriteSummary
+            ReadItems
+            WriteItems
         End Enum
         Public MustOverride Sub CreateForeignKeyConstraints(dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
         Public MustOverride Sub CreateIndexes(dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes

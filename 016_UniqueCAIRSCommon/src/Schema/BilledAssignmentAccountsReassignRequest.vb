@@ -150,6 +150,16 @@ Namespace Schema
         Return True
       End Get
     End Property
+      ''' <summary>
+      ''' The states of a reassign request (its Status, a ProcessStatus) that 018 BulkAssignedAccountChange
+      ''' queues and waits on.
+      ''' </summary>
+      Public Enum Status As Byte
+          Queued = DTO.Table.SwitchRequest.ProcessStatus.Queued
+          Complete = DTO.Table.SwitchRequest.ProcessStatus.Completed
+          [Error] = DTO.Table.SwitchRequest.ProcessStatus.Failed
+          TimedOut = DTO.Table.SwitchRequest.ProcessStatus.Not_Running_Closed_Before_Finishing
+      End Enum
       Public Enum Fields
           Reassign_Parameters
           Date_time
