@@ -17,7 +17,7 @@ Public Class ConnectionGroup
 #Region " Settings "
   Private Shared Function Settings() As DAOBaseHelper
     Dim helper As New DAOBaseHelper(New ConnectionGroupDO, "Connection")
-    helper.PrimarySortField = Schema.ConnectionGroup.Fields.Name.ToString()
+    helper.PrimarySortField = Schema.ConnectionGroup.Fields.Connection_Name.ToString()
     helper.SourceSchema = New Schema.ConnectionGroup
     helper.Displays.InsertUpdate = "ConnectionGroup.InsertUpdate"
     helper.Displays.List = "ConnectionGroup.List"
@@ -107,8 +107,8 @@ Public Class ConnectionGroup
   End Sub
 
   Private Sub ListConnectionsBasic(ByVal p_modelState As Utilities.ModelState)
-    ' Uses the InsertUpdate display, ordered by Name.
-    DoList(p_modelState, "ConnectionGroup.InsertUpdate", Nothing, " ORDER BY " & Schema.ConnectionGroup.Fields.Name.ToString)
+    ' Uses the InsertUpdate display, ordered by the connection name.
+    DoList(p_modelState, "ConnectionGroup.InsertUpdate", Nothing, " ORDER BY " & Schema.ConnectionGroup.Fields.Connection_Name.ToString)
   End Sub
 
   Private Sub Do_ListByBuildingService(ByVal p_modelState As Utilities.ModelState)
