@@ -2,8 +2,9 @@ Imports Unique.Utilities
 Imports WindowsServiceController
 
 ''' <summary>
-''' Two handlers brought into the data layer, reached through the in-process dispatcher as the
-''' client reaches them: the billing account list, and the organisation move (MoveOrgs).
+''' Handlers brought into the data layer, reached through the in-process dispatcher as the client
+''' reaches them: the billing account list and its associated dynamic records utility, and the
+''' organisation move (MoveOrgs).
 ''' </summary>
 Public Class BillingAccountAndOrganizationHandlerTests
     Implements IClassFixture(Of DaoTestDatabase)
@@ -14,7 +15,8 @@ Public Class BillingAccountAndOrganizationHandlerTests
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
-                        "BillingAccount", "BillingAccountOrgAssoc", "OrgData", "BillingAccountSiteAssoc", "BillingAccountSubscriberAssoc", "SubscriberMain", "BillingAccountList", "OrganizationPath")
+                        "BillingAccount", "BillingAccountOrgAssoc", "OrgData", "BillingAccountSiteAssoc", "BillingAccountSubscriberAssoc", "SubscriberMain", "BillingAccountList", "OrganizationPath",
+                        "BillingCustomerCode", "CustomerCodeAccountAssoc", "BillingFundedProgram", "BillingFundedProgramAccountAssoc", "CustomerCodeBilledAssignmentAssoc", "BilledAssignmentAccounts")
     End Sub
 
     <Fact>
@@ -28,6 +30,26 @@ Public Class BillingAccountAndOrganizationHandlerTests
         Assert.Null(ms.Exception)
         Dim listed As DataTable = DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0)
         Assert.Equal("ACC-100", listed.Select("GUID = '" & id.ToString & "'").Single()("Account_Number"))
+    End Sub
+
+    <Fact>
+    Public Sub CreatingAssociatedDynamicRecordsSkipsAccountsClosedBeforeTheDate()
+        Dim account As Guid = Guid.NewGuid, openAssignment As Guid = Guid.NewGuid, closedAssignment As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO BillingAccount (GUID, Account_Number, Allow_Call_Charges, Allow_One_Time_Charges, Allow_Recurring_Charges, Account_Type, Mission_Funded, Mail_Delivery_Preference, EMail_Delivery_Preference) VALUES ('" & account.ToString & "', 'ACC-200', 1, 1, 1, 1, 0, 0, 0)")
+        For Each row In {Tuple.Create(openAssignment, "NULL"), Tuple.Create(closedAssignment, "'2020-01-31'")}
+            DaoTestDatabase.Execute(m_db.ConnectionString, String.Format("INSERT INTO BilledAssignmentAccounts (GUID, BilledAssignmentGUID, ChargeType, SiteGUID, BillingAccountGUID, Billing_Start_Date, Billing_End_Date) VALUES ('{0}', '{1}', 0, '{2}', '{3}', '2019-01-01', {4})",
+                                                                        Guid.NewGuid, row.Item1, Guid.NewGuid, account, row.Item2))
+        Next
+        Dim ms As New ModelState("BillingAccount.UPDATE.CreateAssociatedDynamicRecords")
+        ms.HashTable("FromDate") = New Date(2021, 10, 1)
+
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Dim customerCode As Object = DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT cc.GUID FROM BillingCustomerCode cc INNER JOIN CustomerCodeAccountAssoc cca ON cca.CustomerCodeGUID = cc.GUID WHERE cc.Customer_Code = 'ACC-200' AND cca.BillingAccountGUID = '" & account.ToString & "'")
+        Assert.IsType(Of Guid)(customerCode)
+        Assert.Equal(1, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT COUNT(*) FROM CustomerCodeBilledAssignmentAssoc WHERE CustomerCodeGUID = '" & customerCode.ToString & "' AND BilledAssignmentGUID = '" & openAssignment.ToString & "'")))
+        Assert.Equal(0, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT COUNT(*) FROM CustomerCodeBilledAssignmentAssoc WHERE BilledAssignmentGUID = '" & closedAssignment.ToString & "'")))
     End Sub
 
     <Fact>
