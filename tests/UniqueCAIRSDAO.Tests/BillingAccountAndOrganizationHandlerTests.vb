@@ -7,16 +7,23 @@ Imports WindowsServiceController
 ''' organisation move (MoveOrgs).
 ''' </summary>
 Public Class BillingAccountAndOrganizationHandlerTests
-    Implements IClassFixture(Of DaoTestDatabase)
+    Implements IClassFixture(Of DaoTestDatabase), IDisposable
 
     Private ReadOnly m_db As DaoTestDatabase
 
     Public Sub New(db As DaoTestDatabase)
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
+        ' Signed in afresh on this class's database (a session left by another class names its own database's user).
+        Unique.CAIRS.Common.Privileges.LogOut()
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
                         "BillingAccount", "BillingAccountOrgAssoc", "OrgData", "BillingAccountSiteAssoc", "BillingAccountSubscriberAssoc", "SubscriberMain", "BillingAccountList", "OrganizationPath",
                         "BillingCustomerCode", "CustomerCodeAccountAssoc", "BillingFundedProgram", "BillingFundedProgramAccountAssoc", "CustomerCodeBilledAssignmentAssoc", "BilledAssignmentAccounts")
+    End Sub
+
+    ''' <summary>The signed-in user's session holds this test database's user: signed out, the next class signs in on its own.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Unique.CAIRS.Common.Privileges.LogOut()
     End Sub
 
     <Fact>
