@@ -160,18 +160,18 @@ Public Class WorkOrderProjectResourceApproval
                 Transaction = Connection.BeginTransaction
                 Try
                     bldr.AddRawSQLText("SELECT ")
-                    bldr.AddRawSQLText(approvalSchema.Fn(WorkProjectRMApproval.Fields.CAApprovalGUID, True))
+                    bldr.AddRawSQLText(approvalSchema.Fn(WorkProjectRMApproval.Fields.GUID, True))
                     bldr.AddRawSQLText(" FROM ")
                     bldr.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(packageListView.ViewName, _
                                                     packageListView.Fn(WorkPackageList.Fields.PackageGUID), _
                                                     workProjectRMApprovalAssco.TableName, _
-                                                    workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.WorkOrderProjectGUID), _
+                                                    workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.WorkPackageGUID), _
                                                     True, Nothing, False))
 
                     bldr.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(workProjectRMApprovalAssco.TableName, _
-                                                    workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.CAApprovalGUID), _
+                                                    workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.RMApprovalGUID), _
                                                     approvalSchema.TableName, _
-                                                    approvalSchema.Fn(WorkProjectRMApproval.Fields.CAApprovalGUID), _
+                                                    approvalSchema.Fn(WorkProjectRMApproval.Fields.GUID), _
                                                     False, Nothing, False))
                     bldr.AddRawSQLText(" WHERE ")
                     bldr.AddSQLExpression(packageListView.Fn(WorkPackageList.Fields.PackageGUID, True), "=", p_guid, DbType.Guid)
@@ -191,13 +191,13 @@ Public Class WorkOrderProjectResourceApproval
                         bldr.Reset()
                         ' The association row goes first, so no association is left pointing
                         ' at an approval that has already been deleted. As in the join above,
-                        ' its WorkOrderProjectGUID column is matched against the package GUID.
+                        ' its WorkPackageGUID column is matched against the package GUID.
                         bldr.AddRawSQLText("DELETE FROM ")
                         bldr.AddRawSQLText(workProjectRMApprovalAssco.TableName)
                         bldr.AddRawSQLText(" WHERE ")
-                        bldr.AddSQLExpression(workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.WorkOrderProjectGUID), "=", p_guid, DbType.Guid)
+                        bldr.AddSQLExpression(workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.WorkPackageGUID), "=", p_guid, DbType.Guid)
                         bldr.AddRawSQLText(" AND ")
-                        bldr.AddSQLExpression(workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.CAApprovalGUID), "=", workOrderProjectGUID, DbType.Guid)
+                        bldr.AddSQLExpression(workProjectRMApprovalAssco.Fn(WorkProjectRMApprovalAssoc.Fields.RMApprovalGUID), "=", workOrderProjectGUID, DbType.Guid)
                         cmd = bldr.BuildDbCommand(True)
                         helper.DB.ExecuteNonQuery(cmd)
 
@@ -205,7 +205,7 @@ Public Class WorkOrderProjectResourceApproval
                         bldr.AddRawSQLText("DELETE FROM ")
                         bldr.AddRawSQLText(approvalSchema.TableName)
                         bldr.AddRawSQLText(" WHERE ")
-                        bldr.AddSQLExpression(approvalSchema.Fn(WorkProjectRMApproval.Fields.CAApprovalGUID), "=", workOrderProjectGUID, DbType.Guid)
+                        bldr.AddSQLExpression(approvalSchema.Fn(WorkProjectRMApproval.Fields.GUID), "=", workOrderProjectGUID, DbType.Guid)
                         cmd = bldr.BuildDbCommand(True)
                         helper.DB.ExecuteNonQuery(cmd)
 
@@ -254,7 +254,7 @@ Public Class WorkOrderProjectResourceApproval
         listDataSet.Tables(pendingApprovalView.ViewName).Columns.Add(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status), GetType(String))
 
         Dim statusColumn As DataColumn = listDataSet.Tables(pendingApprovalView.ViewName).Columns(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status))
-        CopyExtendedProperties(statusColumn, listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1"), True)
+        CommonUtilities.CopyExtendedProperties(statusColumn, listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1"), True)
         Properties.ColumnVisible(listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1")) = True
         Dim statusNumber As Integer
         Dim statusDescription As String

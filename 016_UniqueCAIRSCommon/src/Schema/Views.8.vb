@@ -479,6 +479,9 @@ Partial Public Class View
 
         Enum AdditionalFields
             WorkPackageGUID
+            ' The approval's project (the approval table's own WorkOrderProjectGUID column, which the view
+            ' lists), by which 018 WorkOrderProjectResourceApproval lists a project's approvals.
+            WorkOrderProjectGUID
         End Enum
 
         Private m_DbFields As DBFieldCollection

@@ -275,6 +275,9 @@ Partial Public Class View
             ''' <remarks></remarks>
             General_Order_Date_5
 
+            ' The package's activity (its action) and the project's name, by which 018 WorkOrderProjectResourceApproval sorts the approval summary.
+            Activity
+            WorkOrderProjectName
         End Enum
 
         Public Sub New()
@@ -424,6 +427,8 @@ Partial Public Class View
             m_DbFields.Add(projectmanagerref.ViewFieldItem(WorkProject.Fields.General_Order_Date_3), Me.Fn(Fields.General_Order_Date_3))
             m_DbFields.Add(projectmanagerref.ViewFieldItem(WorkProject.Fields.General_Order_Date_4), Me.Fn(Fields.General_Order_Date_4))
             m_DbFields.Add(projectmanagerref.ViewFieldItem(WorkProject.Fields.General_Order_Date_5), Me.Fn(Fields.General_Order_Date_5))
+            m_DbFields.Add(projectmanagerref.ViewFieldItem(WorkProject.Fields.Package_Action), Fields.Activity.ToString)
+            m_DbFields.Add(projectmanagerref.ViewFieldItem(WorkProject.Fields.Alternate_Project_Name), Fields.WorkOrderProjectName.ToString)
 
             Return m_DbFields
         End Function

@@ -8,7 +8,7 @@ namespace Unique.Lib.Model.Display
     [PrimaryKey("GUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
-    public class WorkProjectRMApproval : CairsDBRecord<WorkProjectRMApproval>
+    public partial class WorkProjectRMApproval : CairsDBRecord<WorkProjectRMApproval>
     {
         public WorkProjectRMApproval()
         {
