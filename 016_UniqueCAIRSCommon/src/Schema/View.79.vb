@@ -117,7 +117,7 @@ Namespace Schema
                 p_DbFields.Add(oCRL.ViewFieldItem(CallRecordList.Fields.Called_Number), Fields.Called_Number.ToString)
                 p_DbFields.Add(oCRL.ViewFieldItem(CallRecordList.Fields.Duration), Fields.Duration.ToString)
                 p_DbFields.Add(oCRL.ViewFieldItem(CallRecordList.Fields.Cost), Fields.TotalCost.ToString)
-                p_DbFields.Add(oCRL.ViewFieldItem(CallRecordList.Fields.BilledHistoryGUID), Fields.PUKBillingPeriodGUID.ToString)
+                p_DbFields.Add(New DBField(oCRL.ViewName, oCRL.Fn(CallRecordList.Fields.BilledHistoryGUID), Fields.PUKBillingPeriodGUID.ToString, GetType(Guid)))
 
                 'only used for subscriber sql filter in RB
                 p_DbFields.Add(New DBField(oCRL.ViewName, oCRL.Fn(CallRecordList.Fields.Call_Date), Fields.Original_Called_Date.ToString, GetType(System.DateTime)))
