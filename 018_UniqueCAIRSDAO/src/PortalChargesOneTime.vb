@@ -37,9 +37,9 @@ Public Class PortalChargesOneTime
 
         ' The parent is the billing period. Rows sort by account code, then by telephone
         ' number.
-        dbh.ParentGuidFieldName = EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID.ToString()
-        dbh.PrimarySortField = EquipmentServiceBilledOneTime.Fields.AccountCode.ToString()
-        dbh.SecondarySortField = EquipmentServiceBilledOneTime.Fields.TelephoneNumber.ToString()
+        dbh.ParentGuidFieldName = EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID.ToString()
+        dbh.PrimarySortField = EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID.ToString()
+        dbh.SecondarySortField = EquipmentServiceBilledOneTime.Fields.Item_Number_or_Name.ToString()
         dbh.SourceSchema = New EquipmentServiceBilledOneTime()
         dbh.Displays.InsertUpdate = Keys.PortalChargesOneTime.List
         dbh.Displays.List = Keys.PortalChargesOneTime.List

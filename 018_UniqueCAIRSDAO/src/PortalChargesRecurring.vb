@@ -24,9 +24,9 @@ Partial Public Class PortalChargesRecurring
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         With New DAOBase.DAOBaseHelper(New Unique.CAIRS.Common.Actions.PortalChargesRecurring, "Bill Total")
-            .ParentGuidFieldName = EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID.ToString
-            .PrimarySortField = EquipmentServiceBilledRecurring.Fields.EquipmentServiceHistoryGUID.ToString
-            .SecondarySortField = EquipmentServiceBilledRecurring.Fields.ItemName.ToString
+            .ParentGuidFieldName = EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID.ToString
+            .PrimarySortField = EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID.ToString
+            .SecondarySortField = EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name.ToString
             .SourceSchema = New EquipmentServiceBilledRecurring
             ' Insert/update and list use the same display.
             .Displays.InsertUpdate = "PortalChargesRecurring.List"
@@ -58,7 +58,7 @@ Partial Public Class PortalChargesRecurring
         If Utilities.ADOMod.IsDatasetWithRows(ds) = False Then Exit Sub
 
         Dim equipSchema As New EquipmentServiceBilledRecurring
-        Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount))) = DataFormat.Integer
+        Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.Fn(EquipmentServiceBilledRecurring.Fields.Quantity))) = DataFormat.Integer
         Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.FnChargeAmount)) = DataFormat.Currency
     End Sub
 
@@ -127,27 +127,27 @@ Partial Public Class PortalChargesRecurring
         ' Every selected column other than the summed item count is also listed in the GROUP
         ' BY below. Rows with the same period, name and amount become one row whose counts are
         ' added. For example, "X" at 10.00 with counts 1 and 2 gives one row with count 3.
-        cb.AddRawSQLText("SELECT " & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID))
+        cb.AddRawSQLText("SELECT " & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID))
         cb.AddCommaToSQLText()
         ' The aliases come from the portal view schemas, so the result columns carry those
         ' views' field names.
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName) & " AS " & PortalRecurringChargeDetail.Fields.Description.ToString)
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name) & " AS " & PortalRecurringChargeDetail.Fields.Description.ToString)
         cb.AddCommaToSQLText()
         cb.AddRawSQLText(eqSchema.FnChargeAmount & " AS " & View.PortalOneTimeChargeDetail.Fields.ItemCost.ToString)
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText("SUM(" & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount) & ") AS " & View.PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString)
+        cb.AddRawSQLText("SUM(" & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.Quantity) & ") AS " & View.PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString)
         cb.AddRawSQLText(" FROM " & eqSchema.TableName & " WHERE ")
 
         ' The billing period GUID is passed as a Guid-typed parameter and not placed into the
         ' SQL text.
-        cb.AddSQLExpression(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID), " = ", eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID), billedHistoryGUID, DbType.Guid, True)
+        cb.AddSQLExpression(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), " = ", eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), billedHistoryGUID, DbType.Guid, True)
 
         ' Adding a column to the SELECT list without adding it here makes the grouped query
         ' invalid.
         cb.AddRawSQLText(" GROUP BY ")
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID))
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID))
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName))
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name))
         cb.AddCommaToSQLText()
         cb.AddRawSQLText(eqSchema.FnChargeAmount)
 
