@@ -24,9 +24,9 @@ Partial Public Class PortalChargesRecurring
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         With New DAOBase.DAOBaseHelper(New Unique.CAIRS.Common.Actions.PortalChargesRecurring, "Bill Total")
-            .ParentGuidFieldName = EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID.ToString
-            .PrimarySortField = EquipmentServiceBilledRecurring.Fields.EquipmentServiceHistoryGUID.ToString
-            .SecondarySortField = EquipmentServiceBilledRecurring.Fields.ItemName.ToString
+            .ParentGuidFieldName = EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID.ToString
+            .PrimarySortField = EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID.ToString
+            .SecondarySortField = EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name.ToString
             .SourceSchema = New EquipmentServiceBilledRecurring
             ' Insert/update and list use the same display.
             .Displays.InsertUpdate = "PortalChargesRecurring.List"
@@ -58,7 +58,7 @@ Partial Public Class PortalChargesRecurring
         If Utilities.ADOMod.IsDatasetWithRows(ds) = False Then Exit Sub
 
         Dim equipSchema As New EquipmentServiceBilledRecurring
-        Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount))) = DataFormat.Integer
+        Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.Fn(EquipmentServiceBilledRecurring.Fields.Quantity))) = DataFormat.Integer
         Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.FnChargeAmount)) = DataFormat.Currency
     End Sub
 
@@ -127,27 +127,27 @@ Partial Public Class PortalChargesRecurring
         ' Every selected column other than the summed item count is also listed in the GROUP
         ' BY below. Rows with the same period, name and amount become one row whose counts are
         ' added. For example, "X" at 10.00 with counts 1 and 2 gives one row with count 3.
-        cb.AddRawSQLText("SELECT " & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID))
+        cb.AddRawSQLText("SELECT " & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID))
         cb.AddCommaToSQLText()
         ' The aliases come from the portal view schemas, so the result columns carry those
         ' views' field names.
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName) & " AS " & PortalRecurringChargeDetail.Fields.ChargeName.ToString)
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name) & " AS " & PortalRecurringChargeDetail.Fields.Description.ToString)
         cb.AddCommaToSQLText()
         cb.AddRawSQLText(eqSchema.FnChargeAmount & " AS " & View.PortalOneTimeChargeDetail.Fields.ItemCost.ToString)
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText("SUM(" & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemCount) & ") AS " & View.PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString)
+        cb.AddRawSQLText("SUM(" & eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.Quantity) & ") AS " & View.PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString)
         cb.AddRawSQLText(" FROM " & eqSchema.TableName & " WHERE ")
 
         ' The billing period GUID is passed as a Guid-typed parameter and not placed into the
         ' SQL text.
-        cb.AddSQLExpression(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID), " = ", eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID), billedHistoryGUID, DbType.Guid, True)
+        cb.AddSQLExpression(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), " = ", eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), billedHistoryGUID, DbType.Guid, True)
 
         ' Adding a column to the SELECT list without adding it here makes the grouped query
         ' invalid.
         cb.AddRawSQLText(" GROUP BY ")
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BillingHistoryGUID))
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID))
         cb.AddCommaToSQLText()
-        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.ItemName))
+        cb.AddRawSQLText(eqSchema.Fn(EquipmentServiceBilledRecurring.Fields.Equipment_or_Service_Name))
         cb.AddCommaToSQLText()
         cb.AddRawSQLText(eqSchema.FnChargeAmount)
 
@@ -164,16 +164,16 @@ Partial Public Class PortalChargesRecurring
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.ServiceCustomerGUID), "=", subscrGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SubscriberGUID), "=", subscrGUID, DbType.Guid))
         ' Convert.ToDateTime parses with the current culture and throws if the text is not a
         ' date.
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
         ' The date criteria use "=", so a row matches only when its start equals FromDate
         ' exactly and its end equals ToDate exactly.
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
 
         DoList(p_modelState, criteria, "PortalTCORecurringChargeSummary.List", String.Empty, Nothing)
     End Sub
@@ -190,10 +190,10 @@ Partial Public Class PortalChargesRecurring
 
         criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.BillingAccountGUID), "=", accGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(subschema.Fn(PortalTCORecurringChargeSummary.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
 
         ' This matches the subscriber version except that it filters on AccountGUID and uses
         ' the display that includes the account.
@@ -228,12 +228,12 @@ Partial Public Class PortalChargesRecurring
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.ServiceCustomerGUID), "=", servicecustomerGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.SubscriberGUID), "=", servicecustomerGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
         DoList(p_modelState, criteria, "PortalTCORecurringChargeDetail.List", String.Empty, Nothing)
 
     End Sub
@@ -242,19 +242,19 @@ Partial Public Class PortalChargesRecurring
         Dim backGUID As Guid
         Dim schema As PortalTCORecurringChargeDetail
 
-        ' The BACGUID value is matched against the BillingHistoryGUID field.
+        ' The BACGUID value is matched against the BillingAccountGUID field.
         backGUID = New Guid(p_modelState.HashTable("BACGUID").ToString())
 
         schema = New PortalTCORecurringChargeDetail()
 
         Dim criteria As Search.Group = New Search.Group(Search.SearchOperator.[AND])
 
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.BillingHistoryGUID), "=", backGUID, DbType.Guid))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.BillingAccountGUID), "=", backGUID, DbType.Guid))
         Dim fromDate As Date = Convert.ToDateTime(p_modelState.HashTable("FromDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.SvcStartDate), "=", fromDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_From_Date), "=", fromDate, DbType.DateTime))
 
         Dim toDate As Date = Convert.ToDateTime(p_modelState.HashTable("ToDate").ToString())
-        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.EndTime), "=", toDate, DbType.DateTime))
+        criteria.AddItemToSearch(New Search.Item(schema.Fn(PortalTCORecurringChargeDetail.Fields.Bill_To_Date), "=", toDate, DbType.DateTime))
         DoList(p_modelState, criteria, "PortalTCORecurringChargeDetail.List.WithAccount", String.Empty, Nothing)
 
     End Sub

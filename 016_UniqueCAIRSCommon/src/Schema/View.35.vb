@@ -54,6 +54,12 @@ Partial Public Class View
             Location
             Is_Automatic_Adjustment
             Is_Charge_Reimbursable
+            ' Charge totals 018 BilledInventoryDetail sums: fixed monthly recurring charges, usage, credits and the recurring charge amount.
+            BasicFixedMRC
+            CustomFixedMRC
+            UsageTotal
+            Credits
+            RCAmount
         End Enum
 
         Private Function GetFieldsRecurring() As DBFieldCollection
@@ -111,6 +117,13 @@ Partial Public Class View
             C.Add(sch.EquipmentServiceBilledRecurring.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Is_Automatic_Adjustment), Fields.Is_Automatic_Adjustment.ToString)
 
             C.Add(sch.EquipmentServiceBilledRecurring.DBFieldItem(EquipmentServiceBilledRecurring.Fields.Is_Charge_Reimbursable), Fields.Is_Charge_Reimbursable.ToString)
+            ' The charge totals of a recurring charge row: its recurring charge is the RC amount; it
+            ' holds no fixed monthly split, usage or credit amount.
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.BasicFixedMRC.ToString, GetType(Decimal)))
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.CustomFixedMRC.ToString, GetType(Decimal)))
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.UsageTotal.ToString, GetType(Decimal)))
+            C.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", Fields.Credits.ToString, GetType(Decimal)))
+            C.Add(New EquipmentServiceBilledRecurring().DBFieldItem(EquipmentServiceBilledRecurring.Fields.Recurring_Charge), Fields.RCAmount.ToString)
             Return C
         End Function
 
@@ -243,6 +256,15 @@ Partial Public Class View
             BillType
             BillSendMethod
             BillingCycleName
+            ' Bill amounts 018 UnofficialBillSummaryByNumber sums (BilledHistory columns); RCAmount is the recurring charge.
+            RCAmount
+            BasicRateCharge
+            BasicRateEndUserCharge
+            BasicRateLessEndUserCharge
+            BasicChargePartial
+            DetailCredits
+            CreditPercentage
+            TotalExpressAudit
         End Enum
 
 #Region " GetMetaProperties "
@@ -330,6 +352,14 @@ Partial Public Class View
                 .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Account_Type), Fields.BillType.ToString)
                 .Add(tblAccount.DBFieldItem(BillingAccount.Fields.Mail_Delivery_Preference), Fields.BillSendMethod.ToString)
                 .Add(New DBField(String.Empty, "NULL", Fields.BillingCycleName.ToString, GetType(String)))
+                .Add(New BilledHistory().DBFieldItem(BilledHistory.Fields.Non_Mission_Funded_Recurring_Charge), Fn(Fields.RCAmount))
+                .Add(tblHistory(BilledHistory.Fields.BasicRateCharge), Fn(Fields.BasicRateCharge))
+                .Add(tblHistory(BilledHistory.Fields.BasicRateEndUserCharge), Fn(Fields.BasicRateEndUserCharge))
+                .Add(tblHistory(BilledHistory.Fields.BasicRateLessEndUserCharge), Fn(Fields.BasicRateLessEndUserCharge))
+                .Add(tblHistory(BilledHistory.Fields.BasicChargePartial), Fn(Fields.BasicChargePartial))
+                .Add(tblHistory(BilledHistory.Fields.DetailCredits), Fn(Fields.DetailCredits))
+                .Add(tblHistory(BilledHistory.Fields.CreditPercentage), Fn(Fields.CreditPercentage))
+                .Add(tblHistory(BilledHistory.Fields.TotalExpressAudit), Fn(Fields.TotalExpressAudit))
             End With
             Return coll
         End Function

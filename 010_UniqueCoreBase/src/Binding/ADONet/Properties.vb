@@ -147,6 +147,15 @@ Namespace Binding.ADONet
             FixedDecimal
             Number
             LocalizedString
+            ' Named by 018 (VendorInvoice, ActiveCalls, PortalChargesRecurring, BillingAccountFunding).
+            TwoDecimalPlaces
+            HoursMinutesSeconds
+            [Integer]
+            PhoneNumber
+            TimeDuration
+            DecimalData
+            ' Named by 018 BillingRun: a date and time shown in the user's local time.
+            LocalizeDateTime
         End Enum
 
         ''' <summary>
