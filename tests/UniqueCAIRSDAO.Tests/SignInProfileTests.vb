@@ -11,7 +11,7 @@ Public Class SignInProfileTests
 
     Public Sub New(db As DaoTestDatabase)
         m_db = db
-        db.CreateTables("User_Main", "UserProfileAssoc", "UserBetaFeature", "Profile_Main", "ProfileActionAssoc", "ProfileMenuAssoc", "ProfileSiteAssoc", "ProfileOrgAssoc", New Unique.CAIRS.Common.Schema.ProfileSwitchAssociation().TableName)
+        db.CreateTables("User_Main", "UserProfileAssoc", "UserBetaFeature", "Profile_Main", "ProfileActionAssoc", "ProfileMenuAssoc", "ProfileSiteAssoc", "ProfileOrgAssoc", New Unique.CAIRS.Common.Schema.ProfileSwitchAssociation().TableName, "Profile_Work_Center_Association")
     End Sub
 
     <Fact>
