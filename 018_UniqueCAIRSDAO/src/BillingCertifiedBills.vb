@@ -89,7 +89,7 @@ Public Class BillingCertifiedBills
         Dim schGlobalInfo As New Schema.BillingGlobalInfo
         Dim div As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(div)
-        cmdBuilder.AddRawSQLText(" SELECT " + schGlobalInfo.Fn(Schema.BillingGlobalInfo.Fields.CertifyBillsText) + " FROM " + schGlobalInfo.TableName)
+        cmdBuilder.AddRawSQLText(" SELECT " + schGlobalInfo.Fn(Schema.BillingGlobalInfo.Fields.Certify_Notice_Text) + " FROM " + schGlobalInfo.TableName)
         Dim cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
         Dim fldData As Object = div.DB.ExecuteScalar(cmd)
         Dim fldString As String = ""

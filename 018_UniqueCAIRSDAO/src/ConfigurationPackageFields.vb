@@ -39,7 +39,7 @@ Public Class ConfigurationPackageFields
         Dim customFieldDataValue As String
 
         'Get the custom field data typeDataValue, so that we can filter for the select custom fields based on this type
-        Dim dtTypeDrops As DataTable = ds.Tables("DropDown_" & Schema.ConfigurationPackageFields.Fields.FieldType.ToString)
+        Dim dtTypeDrops As DataTable = ds.Tables("DropDown_" & Schema.ConfigurationPackageFields.Fields.Display_Name.ToString)
         Dim dvTypeDrops As New DataView(dtTypeDrops)
         sb.Append("ValueKEY ='" & "WorkFlowCustomField.LIST" & "'")
         dvTypeDrops.RowFilter = sb.ToString
@@ -50,23 +50,23 @@ Public Class ConfigurationPackageFields
         'Get the actaul custom fields we want to add to the Custom drop down
         Dim tblCustomFields As DataTable = ds.Tables("ConfigurationPackageFields")
         Dim dvCustomFields As New DataView(tblCustomFields)
-        Dim fieldCustomFieldName As String = Schema.ConfigurationPackageFields.Fields.FieldType.ToString
+        Dim fieldCustomFieldName As String = Schema.ConfigurationPackageFields.Fields.Display_Name.ToString
         sb = New System.Text.StringBuilder
         sb.Append(fieldCustomFieldName & "='" & "WorkFlowCustomField.LIST" & "'")
         dvCustomFields.RowFilter = sb.ToString
-        Dim dtCustomFieldCustomDDL As DataTable = ds.Tables("DropDown_" & Schema.ConfigurationPackageFields.Fields.CustomFieldLabel.ToString)
+        Dim dtCustomFieldCustomDDL As DataTable = ds.Tables("DropDown_" & Schema.ConfigurationPackageFields.Fields.Field_Name.ToString)
 
         Dim newRow As DataRow
         Dim FieldName As String
 
         'Loop through all of the custom fields we want and add the appropriate drop down value
         For i As Int32 = 0 To dvCustomFields.Count - 1
-            FieldName = dvCustomFields(i)(Schema.ConfigurationPackageFields.Fields.CustomFieldLabel.ToString)
+            FieldName = dvCustomFields(i)(Schema.ConfigurationPackageFields.Fields.Field_Name.ToString)
             newRow = dtCustomFieldCustomDDL.NewRow
             newRow.Item("ValueKEY") = FieldName
             newRow.Item("DataVALUE") = FieldName
             newRow.Item("Display") = customFieldDataValue
-            newRow.Item(Schema.ConfigurationPackageFields.Fields.FieldType.ToString) = "WorkFlowCustomField.LIST"
+            newRow.Item(Schema.ConfigurationPackageFields.Fields.Display_Name.ToString) = "WorkFlowCustomField.LIST"
             dtCustomFieldCustomDDL.Rows.Add(newRow)
         Next
     End Sub

@@ -10,7 +10,7 @@ Public Class ConfiguredSetsMultiples
 
 
 	''' <summary>
-	''' Lists are sorted by switch name, then by line set number. They use the
+	''' Lists are sorted by switch, then by directory number. They use the
 	''' ConfiguredSetsMultiples.LIST action key and List display.
 	''' </summary>
 	Private Shared Function Settings() As DAOBase.DAOBaseHelper
@@ -19,8 +19,8 @@ Public Class ConfiguredSetsMultiples
 
 		Dim viewSchema As New Schema.View.MultipleAppearanceListings
 
-		base.PrimarySortField = viewSchema.FN(Schema.View.MultipleAppearanceListings.Fields.SwitchName, False)
-		base.SecondarySortField = viewSchema.FN(Schema.View.MultipleAppearanceListings.Fields.Line_SetNumber, False)
+		base.PrimarySortField = viewSchema.FN(Schema.View.MultipleAppearanceListings.Fields.SwitchGUID, False)
+		base.SecondarySortField = viewSchema.FN(Schema.View.MultipleAppearanceListings.Fields.Directory_Number, False)
 		base.SourceSchema = viewSchema
 
 		base.Actions.ListKey = "ConfiguredSetsMultiples.LIST"

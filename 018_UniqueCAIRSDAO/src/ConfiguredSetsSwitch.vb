@@ -10,7 +10,7 @@ Public Class ConfiguredSetsSwitch
 
 
 	''' <summary>
-	''' Lists are sorted by switch name only. They use the ConfiguredSetsSwitch.LIST action key and
+	''' Lists are sorted by switch only. They use the ConfiguredSetsSwitch.LIST action key and
 	''' List display.
 	''' </summary>
 	Private Shared Function Settings() As DAOBase.DAOBaseHelper
@@ -19,7 +19,7 @@ Public Class ConfiguredSetsSwitch
 
 		Dim viewSchema As New Schema.View.ConfiguredSetsSwitch
 
-		base.PrimarySortField = viewSchema.FN(Schema.View.ConfiguredSetsSwitch.Fields.SwitchName, False)
+		base.PrimarySortField = viewSchema.FN(Schema.View.ConfiguredSetsSwitch.Fields.SwitchGUID, False)
 		base.SourceSchema = viewSchema
 
 		base.Actions.ListKey = "ConfiguredSetsSwitch.LIST"

@@ -182,7 +182,7 @@ Public Class DropDowns
                        hasDto = True
 
                    Case "Site." & Schema.Site.Fields.Site_Level.ToString
-                       BuildDbDropDown(dCol.ColumnName, Schema.SiteLevel.TblName, Schema.SiteLevel.Fields.GUID.ToString, Schema.SiteLevel.Fields.Level_Name.ToString)
+                       BuildDbDropDown(dCol.ColumnName, Schema.SiteLevel.TblName, Schema.SiteLevel.Fields.Level_Number.ToString, Schema.SiteLevel.Fields.Level_Name.ToString)
                        Display.Properties.ColumnReadOnly(dCol) = True
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True

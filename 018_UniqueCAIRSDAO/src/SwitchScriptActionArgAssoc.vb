@@ -24,8 +24,8 @@ Public Class SwitchScriptActionArgAssoc
 
         mySettings.Displays.InsertUpdate = "SwitchScriptArgsToParameters.InsertUpdate"
         mySettings.Displays.List = "SwitchScriptArgsToParameters.List"
-        mySettings.ParentGuidFieldName = argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SwitchScriptActionRDORDO_GUID)
-        mySettings.PrimarySortField = argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.Sequence)
+        mySettings.ParentGuidFieldName = argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SwitchScriptActnAssocGUID)
+        mySettings.PrimarySortField = argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SortPosition)
         Return mySettings
 
     End Function

@@ -34,7 +34,7 @@ Partial Public Class Keys
                 Get
                     ' Sorted by directory first, then template name, both taken from
                     ' Schema.ReportTemplate field names.
-                    Return New String() {SchemaRef(Schema.ReportTemplate.Fields.Report_Directory, False), SchemaRef(Schema.ReportTemplate.Fields.Report_Template_Name, False)}
+                    Return New String() {SchemaRef(Schema.ReportTemplate.Fields.Report_Directory, False), SchemaRef(Schema.ReportTemplate.Fields.Report_Name, False)}
                 End Get
             End Property
 

@@ -33,7 +33,7 @@ Partial Public Class Keys
             Public Overrides ReadOnly Property OrderByFields() As String()
                 Get
                     ' Sorted by template name, which is not in the custom list above.
-                    Return New String() {SchemaRef(Schema.ReportTemplate.Fields.Report_Template_Name, False)}
+                    Return New String() {SchemaRef(Schema.ReportTemplate.Fields.Report_Name, False)}
                 End Get
             End Property
 

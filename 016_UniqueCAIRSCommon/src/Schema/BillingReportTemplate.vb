@@ -85,6 +85,7 @@ Partial Public Class BillingReportTemplate
 		m_DbFields.Add(New DBField(TableName, AdditionalFields.Portal_Generation_Option.ToString, False, GetType(Byte), 0, , , , , "Options for generating report to subscriber portal during the Deliver Bills process.", , DropdownExportFileType))
 		' Read by the 018 billing report; nullable, False when not set.
 		m_DbFields.Add(New DBField(TableName, AdditionalFields.IncludeUnofficialLines.ToString, False, GetType(Boolean), 0, DbFieldDefault.False, , , , "Determines whether or not unofficial lines are included in this report."))
+		m_DbFields.Add(New DBField(TableName, ReportTemplate.Fields.Report_Directory.ToString, False, GetType(String), 255))
 
 		Return m_DbFields
 

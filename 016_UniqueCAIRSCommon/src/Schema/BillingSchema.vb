@@ -57,6 +57,8 @@ Partial Public Class BillingGlobalInfo
             p_dataType:=GetType(String), p_maxLength:=50, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
         m_DbFields.Add(New DBField(TableName, Fields.Certify_Notice_Text.ToString, required:=False, _
             p_dataType:=GetType(String), p_maxLength:=2000, p_fieldDefaultValue:=DbFieldDefault.EmptyString))
+        m_DbFields.Add(New DBField(TableName, Fields.Fiscal_Year_End_Date.ToString, required:=False, _
+            p_dataType:=GetType(System.DateTime)))
 
         Return m_DbFields
     End Function

@@ -66,6 +66,8 @@ Namespace Schema
 				.Add(New DBField(TableName, AdditionalFields.ViewKey.ToString, True, GetType(String), 100, DbFieldDefault.Null, , , , "The name of the view in the menu where this report was created."))
 				' A Byte holds 0 to 255, and the column defaults to zero.
 				.Add(New DBField(TableName, AdditionalFields.Report_Type.ToString, True, GetType(Byte), 0, DbFieldDefault.Zero, , , , "The type of report.  Detail or Total."))
+				.Add(New DBField(TableName, Fields.Report_File_Name.ToString, False, GetType(String), 255))
+				.Add(New DBField(TableName, Fields.Report_Directory.ToString, False, GetType(String), 255))
 
 			End With
 			Return m_DbFields

@@ -176,6 +176,7 @@ Namespace Schema
                 ' name must match AdditionalFields.Primary_Number so that AdditionalViewFieldItem
                 ' can find it by name.
                 fieldList.Add(New DBField(spnos.ViewName, spnos.Fn(PrimaryNumberOnSet.Fields.Directory_Number), AdditionalFields.Primary_Number.ToString, GetType(String)))
+                fieldList.Add(New DBField(New SetMain().TableName, New SetMain().Fn(SetMain.Fields.SwitchGUID), AdditionalFields.SwitchGUID.ToString, GetType(System.Guid)))
                 Return fieldList
             End Function
             Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
