@@ -31,7 +31,7 @@ Public Class DAOAccountAssoc
         cmd.AddFromClause()
         ' The inner join drops association rows whose account is not found in BillingAccount.
         ' Only the association columns are returned, sorted by account name.
-        cmd.AddRawSQLText(SQLInnerJoin(schAssoc.TableName, schAssoc.AccountGuidFieldName, schBillingAccount.TableName, schBillingAccount.FnGUID))
+        cmd.AddInnerJoin(schAssoc.TableName, schAssoc.AccountGuidFieldName, schBillingAccount.TableName, schBillingAccount.FnGUID, True)
         cmd.AddWhereClause()
         cmd.AddSQLExpression(schAssoc.TableName & "." & schAssoc.RecordGuidFieldName, "=", recordGuid, DbType.Guid)
         cmd.AddOrderByClause()

@@ -1123,7 +1123,7 @@ Public Class Maintenance
             'Step 1: Auto Join Sites to SwitchSiteAssoc table.
             If isSwitchRelated Then
                 switchGuid = CType(p_modelState.HashTable("SwitchGUID"), Guid)
-                sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "SwitchSiteAssociation", SwitchSiteAssociation.Fields.SiteGUID.ToString))
+                sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "SwitchSiteAssociation", SwitchSiteAssociation.Fields.SiteGUID.ToString, True))
             End If
 
             If isDialPlanRelated Then
@@ -1133,12 +1133,12 @@ Public Class Maintenance
                     Dim tempINNERjoin As String
                     ' Need to remove the site path view name from the 2nd INNER JOIN statement, because there can't be more than
                     ' one base table or view in the same statement.
-                    tempINNERjoin = ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.SiteGUID.ToString)
+                    tempINNERjoin = ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.SiteGUID.ToString, True)
                     tempINNERjoin = Mid(tempINNERjoin, schSitePath.ViewName.Length + 1)
                     sqlBuilder.AddRawSQLText(tempINNERjoin)
                 Else
                     dialPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
-                    sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.SiteGUID.ToString))
+                    sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSitePath.ViewName, schSitePath.Fn(View.SitePath.Fields.GUID), "NumberPlanSiteAssociation", NumberPlanSiteAssociation.Fields.SiteGUID.ToString, True))
                 End If
             End If
         Else
@@ -1373,7 +1373,7 @@ Public Class Maintenance
         'Create the Auto Join Statements.
         If isDialPlanRelated Then
             dialPlanGuid = CType(p_modelState.HashTable("DialPlanGUID"), Guid)
-            sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSwitchListByDialPlan.ViewName, schSwitchListByDialPlan.Fn(View.SwitchList.Fields.GUID), "NumberPlanSwitchAssociation", NumberPlanSwitchAssociation.Fields.SwitchGUID.ToString))
+            sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSwitchListByDialPlan.ViewName, schSwitchListByDialPlan.Fn(View.SwitchList.Fields.GUID), "NumberPlanSwitchAssociation", NumberPlanSwitchAssociation.Fields.SwitchGUID.ToString, True))
         Else
             sqlBuilder.AddRawSQLText(schSwitchListByDialPlan.ViewName)
         End If

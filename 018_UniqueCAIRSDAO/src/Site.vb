@@ -214,7 +214,7 @@ Public Class Site
     builder.AddCommaToSQLText()
     builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.ParentGUID))
     builder.AddCommaToSQLText()
-    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID))
+    builder.AddRawSQLText(sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID, True))
 
     'FROM
     builder.AddRawSQLText(" FROM ")
@@ -228,7 +228,7 @@ Public Class Site
                             sites.TableName, _
                             sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
                             "SwitchSiteAssociation", _
-                            CAIRS.Common.Schema.SwitchSiteAssociation.Fields.SiteGUID.ToString))
+                            CAIRS.Common.Schema.SwitchSiteAssociation.Fields.SiteGUID.ToString, True))
       End If
       If hasNumberPlanGuid Then
         If switchHasFilter Then
@@ -237,7 +237,7 @@ Public Class Site
                                       sites.TableName, _
                                       sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
                                       "NumberPlanSiteAssociation", _
-                                      CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.SiteGUID.ToString)
+                                      CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.SiteGUID.ToString, True)
 
           ' Mid is 1-based, so starting at TableName.Length + 1 drops the first TableName.Length
           ' characters; with a 4-character table name the text is kept from the 5th character
@@ -251,7 +251,7 @@ Public Class Site
                                   sites.TableName, _
                                   sites.Fn(CAIRS.Common.Schema.Site.Fields.GUID), _
                                   "NumberPlanSiteAssociation", _
-                                  CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.SiteGuid.ToString))
+                                  CAIRS.Common.Schema.NumberPlanSiteAssociation.Fields.SiteGuid.ToString, True))
         End If
       End If
     Else

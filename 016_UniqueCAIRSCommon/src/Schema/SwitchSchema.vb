@@ -377,8 +377,8 @@ Namespace Schema
 
             ' GUID has no default, so every port group row must supply its own key.
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Identifies the Switch."))
-            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:="Identifies the Site."))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDescription:="Identifies the Switch."))
+            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, False, GetType(System.Guid), p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:="Identifies the Site."))
             ' Port group names are limited to 50 characters.
             m_DbFields.Add(New DBField(TableName, Fields.Port_Group_Name.ToString, True, GetType(System.String), 50, DbFieldDefault.Zeros, p_fieldDescription:="Provides the Port Group Name."))
             m_DbFields.Add(New DBField(TableName, Fields.Description.ToString, False, GetType(System.String), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_fieldDescription:="Provides information about the Port Group - Description."))
