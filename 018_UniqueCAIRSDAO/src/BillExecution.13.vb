@@ -323,7 +323,7 @@ Partial Class BillExecution
             newCmd.AddSelectClause()
             newCmd.AddRawSQLText(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, True))
             newCmd.AddFromClause()
-            newCmd.AddRawSQLText(ADOMod.SQLLeftOuterJoin(billedAssignmentSchema.TableName, billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, False), BAAccounts.TableName, BAAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID, False)))
+            newCmd.AddRawSQLText(ADOMod.SQLLeftOuterJoin(billedAssignmentSchema.TableName, billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, False), BAAccounts.TableName, BAAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID, False), True))
             newCmd.AddWhereClause()
             newCmd.AddSQLExpression(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.ParentBilledAssignmentGUID, False), "=", billAssnGuid, DbType.Guid)
 
