@@ -1,6 +1,6 @@
 // Stand-ins for the parts of the dynamic billing engine that 018's BillingRun and
-// CustomerCodeNoticeMain reach in a line: the billing report templates and the funding report
-// export (Report.StandardActions.LoadReportTemplate, Report.BuildExcelReport), the run warnings that
+// CustomerCodeNoticeMain reach in a line: the funding report export (Report.BuildExcelReport; the
+// billing report templates are 021 Report.StandardActions), the run warnings that
 // check a run's computed bill (Warnings.BillingWarnings) and the rollback of a billing period
 // (Rollback.RollbackBillPeriodManager). No part holds the engine; these classes do no work.
 using System;
@@ -10,20 +10,6 @@ using Unique.Utilities;
 
 namespace Unique.Framework.Billing.Dynamic.Report
 {
-    /// <summary>
-    /// Stand-in: the dynamic billing report templates are not part of this build.
-    /// </summary>
-    public static class StandardActions
-    {
-        /// <summary>
-        /// Sets the model state's exception to say that the billing report templates are not part of this build.
-        /// </summary>
-        public static void LoadReportTemplate(ModelState p_modelState)
-        {
-            p_modelState.Exception = new UniqueException("The dynamic billing report templates are not part of this build.");
-        }
-    }
-
     /// <summary>
     /// Stand-in: the dynamic funding report export (018 CustomerCodeNoticeMain's attachment) is
     /// not part of this build.
