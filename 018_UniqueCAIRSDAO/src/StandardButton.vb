@@ -100,8 +100,8 @@ Partial Public Class StandardButton
         ' query it only once.
         Dim setEntry = DirectoryLoadProps.LoadRelatedDirectory_GetSwitchDTO(p_modelState)
         Select Case CType(setEntry.SwitchType, Table.Switch.SwitchType)
-            Case Table.Switch.SwitchType.CALTETIX : LoadRelatedDirectory_CALTETIX(p_modelState, loadType)
-            Case Table.Switch.SwitchType.Cisco : LoadRelatedDirectory_Cisco(p_modelState, loadType)
+            Case Table.Switch.SwitchType.CALTETIX_3C : LoadRelatedDirectory_CALTETIX(p_modelState, loadType)
+            Case Table.Switch.SwitchType.Unified_Communications_Manager : LoadRelatedDirectory_Cisco(p_modelState, loadType)
             ' Any switch type other than CALTETIX or Cisco ends the load with an exception.
             Case Else : StandardSetDevice.ThrowSwitchTypeNotSupportedException(CType(setEntry.SwitchType, Table.Switch.SwitchType))
         End Select
@@ -117,7 +117,7 @@ Partial Public Class StandardButton
         Dim btnGuid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
 
         Dim lstModel As SubscriberDirectoryListModel = SubscriberDirectoryListModel.ListByDirectory(btnGuid, p_modelState)
-        For Each model In lstModel.DataList
+        For Each model As SubscriberDirectoryAssocModel In lstModel.DataList
             ' One subscriber SELECT per list row. The result is merged into that row.
             Dim subModelState = LoadSubscriber(model.DTO.SubscriberGUID)
             model.UpdateSubscriberData(subModelState)
@@ -149,7 +149,7 @@ Partial Public Class StandardButton
     End Sub
 
     Private Sub SetSubscriberModelList(lstAssoc As SubscriberDirectoryListModel, p_modelState As ModelState)
-        For Each model In lstAssoc.DataList
+        For Each model As SubscriberDirectoryAssocModel In lstAssoc.DataList
             ' Only rows with no detail loaded yet get a subscriber SELECT. It goes to index 0
             ' so it comes before the other states of that master.
             If model.SubscriberDetailModel Is Nothing Then
@@ -422,7 +422,7 @@ Partial Public Class StandardButton
             DAOEntry.PerformActionIfAllowed(caltetixUserAssoc, Privs)
 
             If LoadType = SwitchDataLoadType.AddSubscriber Then
-                For Each model In lstAssoc.DataList
+                For Each model As SubscriberDirectoryAssocModel In lstAssoc.DataList
                     Dim userAssocModelState = caltetixUserAssoc.DeepCopy
                     ' A subscriber with no user name stops the whole load, since the CALTETIX user
                     ' is matched by domain name.
@@ -540,7 +540,7 @@ Partial Public Class StandardButton
                     ' Only a directory on this switch is taken, the first found. Otherwise
                     ' CiscoDirectoryGuid stays Nothing.
                     Dim switchDirDTOs = CommonQuery(Of Table.CiscoDirectory.DTOBasic).List(NumberInSwitch, "Directory_Number")
-                    For Each dto In switchDirDTOs
+                    For Each dto As Table.CiscoDirectory.DTOBasic In switchDirDTOs
                         If dto.SwitchGUID = SwitchDTO.GUID Then
                             CiscoDirectoryGuid = dto.GUID
                             Exit For

@@ -115,7 +115,7 @@ Public Class StandardSetDevice
                 {4} FROM ", mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetDeviceIdentifier, True), mySchema.Building.Fn(CairsSchema.Building.Fields.Building_Name, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetName, True), mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectIdentifier, True)))
 
     myCMD.AddLeftOuterJoin(mySchema.PrimaryData.TableName, mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, False), mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.GUID, False), True, Nothing, False)
-    myCMD.AddLeftOuterJoin(mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.CrossConnectGUID, False), mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectGUID, False), False, Nothing, False)
+    myCMD.AddLeftOuterJoin(mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.GUID, False), mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.AssignmentGUID, False), False, Nothing, False)
     myCMD.AddLeftOuterJoin(mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.BuildingGUID, False), mySchema.Building.TableName, mySchema.Building.Fn(CairsSchema.Building.Fields.GUID, False), False, Nothing, False)
 
     myCMD.AddWhereClause()
