@@ -28,7 +28,7 @@ Public Class Interface911
         ' ManageCustomActionKey.
         Dim customSettings As DAOBaseHelper = New DAOBaseHelper("Interface911", DAOBaseHelper.Options.ExcludeAllActions)
         customSettings.SourceSchema = New Schema.Interface911
-        customSettings.PrimarySortField = Schema.Interface911.Fields.TemplateName.ToString
+        customSettings.PrimarySortField = Schema.Interface911.Fields.Template_Name.ToString
         customSettings.Actions.ListKey = "Interface911.LIST"
         customSettings.Actions.SelectKey = "Interface911.SELECT"
         customSettings.Displays.InsertUpdate = "Interface911.InsertUpdate"
@@ -270,7 +270,7 @@ Public Class Interface911
         Dim re As DataRow = dtbEmail.Rows(0)
         Dim EmailAd As String
 
-        EmailAd = StringManip.ObjectToCStr(re(Schema.Interface911.Fields.EmailAddress.ToString))
+        EmailAd = StringManip.ObjectToCStr(re(Schema.Interface911.Fields.Email_Address.ToString))
 
         ' A missing address skips only the email. The last generated list is still updated
         ' below.
@@ -312,7 +312,7 @@ Public Class Interface911
         End If
 
         processManager.MessagePrefix = String.Empty
-        processManager.UpdateMessage("Completed processing template, " & helpList911.TemplateName, DTO.Table.ServiceManagerLogging.NotificationLevel.Success)
+        processManager.UpdateMessage("Completed processing template, " & helpList911.TemplateName, DTO.Table.ServiceManagerLogging.NotificationLevel.None)
     End Sub
 
     Private Function Create_ColMap_From_DataBase(ByVal interface911Guid As Guid) As DataTable
@@ -322,17 +322,17 @@ Public Class Interface911
         Dim schColumMapping As New Schema.Interface911_ColumnMapping
         Dim schInterface911 As New Schema.Interface911
 
-        Dim schColumColumNameActual1 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual1)
-        Dim schColumColumNameActual2 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual2)
-        Dim schColumColumNameActual3 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual3)
-        Dim schColumColumNameActual4 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual4)
-        Dim schColumColumNameActual5 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual5)
-        Dim schColumColumNameActual6 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual6)
-        Dim schColumColumNameActual7 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual7)
-        Dim schColumColumNameActual8 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual8)
-        Dim schColumColumNameActual9 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActual9)
-        Dim schColumColumNameActualOutputFileName As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.ColumnNameActualOutputFileName)
-        Dim schInterface911EmailAddress As String = schInterface911.Fn(Schema.Interface911.Fields.EmailAddress)
+        Dim schColumColumNameActual1 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.Index_911)
+        Dim schColumColumNameActual2 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.Table_Name)
+        Dim schColumColumNameActual3 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.Field_Name)
+        Dim schColumColumNameActual4 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Source_Name)
+        Dim schColumColumNameActual5 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Field_Name)
+        Dim schColumColumNameActual6 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Source_Name)
+        Dim schColumColumNameActual7 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Field_Name)
+        Dim schColumColumNameActual8 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Source_Name)
+        Dim schColumColumNameActual9 As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Field_Name)
+        Dim schColumColumNameActualOutputFileName As String = schColumMapping.Fn(Schema.Interface911_ColumnMapping.Fields.Set_Value)
+        Dim schInterface911EmailAddress As String = schInterface911.Fn(Schema.Interface911.Fields.Email_Address)
 
         ' The first column is unnamed and gets a default name. The OutputFileName column sits
         ' between Actual3 and Actual4, so keep this order if anything reads the columns by
@@ -388,7 +388,7 @@ Public Class Interface911
 
         'Get the column name from the schema for Interface911
         Dim schInterface911 As New Schema.Interface911
-        Dim schInterface911EmailAddress As String = schInterface911.Fn(Schema.Interface911.Fields.EmailAddress)
+        Dim schInterface911EmailAddress As String = schInterface911.Fn(Schema.Interface911.Fields.Email_Address)
 
         ' The first column is unnamed, and the address is read by name at the call site.
         dt.Columns.Add()
@@ -552,7 +552,7 @@ Public Class Interface911
                 drDial_Plans = dt_911_Dial_Plans.NewRow
 
                 drDial_Plans(i911_dialPlans.Fn(Schema.Interface911_DialPlans.Fields.Interface911GUID)) = interface911GUID
-                drDial_Plans(i911_dialPlans.Fn(Schema.Interface911_DialPlans.Fields.NumberPlanGUID)) = dialPlanGUID
+                drDial_Plans(i911_dialPlans.Fn(Schema.Interface911_DialPlans.Fields.NumberPlanMainGUID)) = dialPlanGUID
 
                 dt_911_Dial_Plans.Rows.Add(drDial_Plans)
 
@@ -913,7 +913,7 @@ Public Class Interface911
                     Dim guid2 As Guid
 
                     For Each dr_Interface911_DialPlan In dtInterface911_DialPlan.Rows
-                        guid2 = DirectCast(dr_Interface911_DialPlan(schExceptionHandling.Fn(Schema.Interface911_DialPlans.Fields.NumberPlanGUID)), Guid)
+                        guid2 = DirectCast(dr_Interface911_DialPlan(schExceptionHandling.Fn(Schema.Interface911_DialPlans.Fields.NumberPlanMainGUID)), Guid)
                         If numberPlanGuid = guid2 Then
                             include = True
                             Exit For

@@ -79,16 +79,16 @@ Private Shared Function Settings() As DAOBaseHelper
     ''' </summary>
     Private Sub UpdateTableWithColumnMap(ByVal dtable As DataTable, ByVal dRow As DataRow, ByVal schTColMap As Interface911_ColumnMapping, ByVal manager As Unique.Framework.SystemSetting.Data.Interface911.IFormatManager, ByVal standardOnly As Boolean)
 
-        Dim custom_Name As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Custom_Name)
-        Dim mapped_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_Table)
-        Dim mapped_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_Field)
-        Dim value As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Value)
-        Dim mapped_cisco_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_Cisco_Table)
-        Dim mapped_Cisco_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_Cisco_Field)
-        Dim mapped_AS5300_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_AS5300_Table)
-        Dim mapped_AS5300_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_AS5300_Field)
-        Dim mapped_CALTETIX_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_CALTETIX_Table)
-        Dim mapped_CALTETIX_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Mapped_CALTETIX_Field)
+        Dim custom_Name As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Index_911)
+        Dim mapped_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Table_Name)
+        Dim mapped_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Field_Name)
+        Dim value As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Set_Value)
+        Dim mapped_cisco_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Source_Name)
+        Dim mapped_Cisco_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Field_Name)
+        Dim mapped_AS5300_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Source_Name)
+        Dim mapped_AS5300_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Field_Name)
+        Dim mapped_CALTETIX_Table As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Source_Name)
+        Dim mapped_CALTETIX_Field As String = schTColMap.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Field_Name)
 
         ' DBNull cells become empty strings through ToString, so a null saved value leaves the
         ' target cell blank.
@@ -188,16 +188,16 @@ Private Shared Function Settings() As DAOBaseHelper
 
         sch_GUID = sch.Fn(Schema.Interface911_ColumnMapping.Fields.GUID)
         sch_411GUID = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Interface911GUID)
-        sch_Nena_Index = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Nena_Index)
+        sch_Nena_Index = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Index_911)
         sch_Table_Name = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Table_Name)
         sch_Field_Name = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Field_Name)
-        sch_Cisco_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Custom_Source)
-        sch_Cisco_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Custom_Field)
-        sch_AS5300_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Custom_Source)
-        sch_AS5300_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Custom_Field)
-        sch_CALTETIX_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Custom_Source)
-        sch_CALTETIX_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Custom_Field)
-        sch_Set_Value = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Value)
+        sch_Cisco_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Source_Name)
+        sch_Cisco_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Field_Name)
+        sch_AS5300_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Source_Name)
+        sch_AS5300_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Field_Name)
+        sch_CALTETIX_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Source_Name)
+        sch_CALTETIX_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Field_Name)
+        sch_Set_Value = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Set_Value)
         newRowGuid = Guid.NewGuid
 
         ' Both lists must keep the same twelve-column order, so a new field goes at the same
@@ -291,16 +291,16 @@ Private Shared Function Settings() As DAOBaseHelper
         Dim sch_CALTETIX_Ctm_Source As String
         Dim sch_CALTETIX_Ctm_Field As String
 
-        sch_Nena_Index = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Nena_Index)
+        sch_Nena_Index = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Index_911)
         sch_Table_Name = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Table_Name)
         sch_Field_Name = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Field_Name)
-        sch_Cisco_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Custom_Source)
-        sch_Cisco_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Custom_Field)
-        sch_AS5300_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Custom_Source)
-        sch_AS5300_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Custom_Field)
-        sch_CALTETIX_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Custom_Source)
-        sch_CALTETIX_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Custom_Field)
-        sch_Set_Value = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Value)
+        sch_Cisco_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Source_Name)
+        sch_Cisco_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Cisco_Field_Name)
+        sch_AS5300_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Source_Name)
+        sch_AS5300_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.AS5300_Field_Name)
+        sch_CALTETIX_Ctm_Source = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Source_Name)
+        sch_CALTETIX_Ctm_Field = sch.Fn(Schema.Interface911_ColumnMapping.Fields.CALTETIX_Field_Name)
+        sch_Set_Value = sch.Fn(Schema.Interface911_ColumnMapping.Fields.Set_Value)
 
         'if the data set contains the custom table for Interface 911
         'it is due to the custom table being modified with the grid on the

@@ -138,7 +138,8 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.UPDATE.Services"
 					UpdateServices(p_modelState)
 				Case "WindowService.UPDATE.Run911Interface"
-					Unique.Framework.SystemSetting.Data.Interface911.Interface911StandIn.Run911InterfaceFromService(p_modelState)
+					Dim theInterface911 As New Interface911
+					theInterface911.Run911InterfaceFromService(p_modelState, m_UserPrivs)
 				Case "WindowService.UPDATE.Run411Interface"
 					Dim theInterface As New Interface411
 					theInterface.Run411InterfaceFromService(p_modelState, m_UserPrivs)
