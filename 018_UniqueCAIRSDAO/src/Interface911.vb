@@ -699,10 +699,10 @@ Public Class Interface911
         ' before display.
         dsDialPlan = SelectTemplate911_DialPlans(dsDialPlan.Tables(0), dtDialPlans_911, interface911GUID)
 
-        ' Name and type are shown for reference only. Do_ClearAndSaveDialPlan reads just the
+        ' Name and mask are shown for reference only. Do_ClearAndSaveDialPlan reads just the
         ' GUID and Include columns.
-        Display.Properties.ColumnReadOnly(dsDialPlan.Tables(0).Columns(Schema.NumberPlanMain.Fields.NumberPlanName.ToString)) = True
-        Display.Properties.ColumnReadOnly(dsDialPlan.Tables(0).Columns(Schema.NumberPlanMain.Fields.TypeGUID.ToString)) = True
+        Display.Properties.ColumnReadOnly(dsDialPlan.Tables(0).Columns(Schema.NumberPlanMain.Fields.Number_Plan_Name.ToString)) = True
+        Display.Properties.ColumnReadOnly(dsDialPlan.Tables(0).Columns(Schema.NumberPlanMain.Fields.Directory_Number_Mask.ToString)) = True
 
         'Set the column hidden after the call as the PropertySet changes the value back to unhidden
         Display.Properties.ColumnVisible(dsDialPlan.Tables(0).Columns(Schema.Interface911_DialPlans.Fields.Interface911GUID.ToString), True) = False

@@ -66,10 +66,10 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
                 AddRecords(current, modelState, InterfaceDataParams.KeyIncluded, null, "Emergency_Location_Extension", "GUID", colMap);
             else
             {
-                AddRecords(current, modelState, InterfaceDataParams.KeyIncluded, null, "DirectoryNumber", "GUID", colMap);
-                AddRecords(current, modelState, InterfaceDataParams.KeyCisco, "Cisco", "DirectoryNumber", "GUID", colMap);
-                AddRecords(current, modelState, InterfaceDataParams.KeyAS5300, "AS5300", "UserDirectoryNumber", "GUID", colMap);
-                AddRecords(current, modelState, InterfaceDataParams.KeyCALTETIX, "CALTETIX", "CALTETIXAddressNumber", "GUID", colMap);
+                AddRecords(current, modelState, InterfaceDataParams.KeyIncluded, null, "Directory_Number", "GUID", colMap);
+                AddRecords(current, modelState, InterfaceDataParams.KeyCisco, "Cisco", "Directory_Number", "GUID", colMap);
+                AddRecords(current, modelState, InterfaceDataParams.KeyAS5300, "AS5300", "User_Directory_Number", "GUID", colMap);
+                AddRecords(current, modelState, InterfaceDataParams.KeyCALTETIX, "CALTETIX", "CALTETIX_Address_Number", "GUID", colMap);
             }
 
             List<Record> written = MarkChanges(current, modelState.HashTable[Unique.CAIRS.Common.StateItems.Template911.LastGeneratedDataTable] as DataTable);

@@ -72,12 +72,18 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
             ICommandBuilder cb = daoManager.CreateCommandBuilder();
             build(cb);
             var dt = new DataTable(tableName);
+            // The outer joins leave the joined table's columns empty: its keys and non-null rules don't hold here.
+            var ds = new DataSet { EnforceConstraints = false };
+            ds.Tables.Add(dt);
             using (DbCommand cmd = cb.BuildDbCommand(true))
             using (DbDataReader reader = daoManager.ExecutionManager.ExecuteReader(cmd))
             {
                 dt.Load(reader);
             }
-            foreach (DataColumn c in dt.Columns) c.ReadOnly = false;
+            dt.PrimaryKey = null;
+            dt.Constraints.Clear();
+            foreach (DataColumn c in dt.Columns) { c.ReadOnly = false; c.AllowDBNull = true; c.Unique = false; }
+            ds.Tables.Remove(dt);
             return dt;
         }
     }
@@ -96,9 +102,9 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
             {
                 cb.AddRawSQLText("SELECT NumberPlanListing.*, StandardDirectory.* FROM NumberPlanListing" +
                     " LEFT JOIN StandardDirectory ON StandardDirectory.NumberPlanListingGUID = NumberPlanListing.GUID" +
-                    " WHERE NumberPlanListing.DateLastDeleted IS NULL AND NumberPlanListing.NumberPlanGUID IN (" + p.IncludedNumberPlans() + ")");
+                    " WHERE NumberPlanListing.Date_Last_Deleted IS NULL AND NumberPlanListing.NumberPlanGUID IN (" + p.IncludedNumberPlans() + ")");
                 if (p.Help911.StandardRecordsOnly) cb.AddRawSQLText(" AND StandardDirectory.GUID IS NOT NULL");
-                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("NumberPlanListing.DirectoryNumber", "=", lookupNumber, DbType.String); }
+                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("NumberPlanListing.Directory_Number", "=", lookupNumber, DbType.String); }
             });
         }
     }
@@ -115,7 +121,7 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
                 cb.AddRawSQLText("SELECT CiscoDirectory.*, NumberPlanListing.NumberPlanGUID FROM CiscoDirectory" +
                     " INNER JOIN NumberPlanListing ON NumberPlanListing.GUID = CiscoDirectory.NumberPlanListingGuid" +
                     " WHERE NumberPlanListing.NumberPlanGUID IN (" + p.IncludedNumberPlans() + ")");
-                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("CiscoDirectory.DirectoryNumber", "=", lookupNumber, DbType.String); }
+                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("CiscoDirectory.Directory_Number", "=", lookupNumber, DbType.String); }
             });
         }
     }
@@ -132,7 +138,7 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
                 cb.AddRawSQLText("SELECT AS5300Phone.*, NumberPlanListing.NumberPlanGUID FROM AS5300Phone" +
                     " INNER JOIN NumberPlanListing ON NumberPlanListing.GUID = AS5300Phone.NumberPlanListingGuid" +
                     " WHERE NumberPlanListing.NumberPlanGUID IN (" + p.IncludedNumberPlans() + ")");
-                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("AS5300Phone.UserDirectoryNumber", "=", lookupNumber, DbType.String); }
+                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("AS5300Phone.User_Directory_Number", "=", lookupNumber, DbType.String); }
             });
         }
     }
@@ -147,10 +153,10 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
             return InterfaceDataParams.Fill("CALTETIXAddress", cb =>
             {
                 cb.AddRawSQLText("SELECT CALTETIXAddress.*, NumberPlanListing.NumberPlanGUID FROM CALTETIXAddress" +
-                    " INNER JOIN NumberPlanListing ON NumberPlanListing.DirectoryNumber = CALTETIXAddress.CALTETIXAddressNumber" +
+                    " INNER JOIN NumberPlanListing ON NumberPlanListing.Directory_Number = CALTETIXAddress.CALTETIX_Address_Number" +
                     " AND NumberPlanListing.SwitchGUID = CALTETIXAddress.SwitchGUID" +
                     " WHERE NumberPlanListing.NumberPlanGUID IN (" + p.IncludedNumberPlans() + ")");
-                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("CALTETIXAddress.CALTETIXAddressNumber", "=", lookupNumber, DbType.String); }
+                if (lookupNumber != "") { cb.AddRawSQLText(" AND "); cb.AddSQLExpression("CALTETIXAddress.CALTETIX_Address_Number", "=", lookupNumber, DbType.String); }
             });
         }
     }
