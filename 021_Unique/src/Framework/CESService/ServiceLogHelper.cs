@@ -29,6 +29,26 @@ namespace Unique.Framework.CESService
         }
 
         /// <summary>
+        /// The service named in the model state; the first log helper of a run (isFirst) clears the
+        /// service's logged details of the run before.
+        /// </summary>
+        public ServiceLogHelper(Utilities.ModelState p_modelState, bool isFirst)
+            : this(p_modelState)
+        {
+            if (isFirst && m_config != null)
+            {
+                var daoManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(null);
+                var cb = daoManager.CreateCommandBuilder();
+                cb.AddRawSQLText("DELETE FROM " + DTO.Table.ServiceManagerLoggingDetail.SchemaDef.TableOrViewName + " WHERE ");
+                cb.AddSQLExpression(DTO.Table.ServiceManagerLoggingDetail.SchemaDef.FdServiceManagerLogGUID, "=", m_config.GUID, System.Data.DbType.Guid);
+                using (var cmd = cb.BuildDbCommand(true))
+                {
+                    daoManager.ExecutionManager.ExecuteNonQuery(cmd);
+                }
+            }
+        }
+
+        /// <summary>
         /// The service whose Service_Action_Name is processName.
         /// </summary>
         public ServiceLogHelper(string processName)

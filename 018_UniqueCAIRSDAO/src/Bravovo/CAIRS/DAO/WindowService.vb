@@ -191,7 +191,7 @@ Namespace Global.Unique.CAIRS.DAO
 				Case "WindowService.CALTETIXSwitchSync"
 					Unique.SwitchAPI.CALTETIX.CALTETIXSync.ManageSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.AvayaSipSync"
-					Unique.SwitchAPI.Avaya.AvayaSipSyncStandIn.DoAllAvayaSipSyncs(p_modelState)
+					Unique.SwitchAPI.Avaya.AvayaSipSync.DoAllAvayaSipSyncs(p_modelState)
 				Case "WindowService.AvayaDataSync"
 					Unique.Framework.StandardSets.Sync.Avaya.AvayaSyncManager.DoAvayaDataSync(p_modelState, m_UserPrivs.CoreUser)
 				Case "WindowService.LegacyToStandardRecordSync"

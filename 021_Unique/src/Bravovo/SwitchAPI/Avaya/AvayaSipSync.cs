@@ -4,7 +4,6 @@ using Unique.DTO.Table.ServiceManagerLogging;
 using Unique.Framework.CESService;
 using Unique.Framework.StandardSets.Sync.Avaya;
 using Unique.Lib.Model.Display;
-using Unique.Lib.Model.Display.Color;
 using Unique.SwitchAPI.Avaya.models;
 using Unique.SwitchAPI.Foundation.Switch;
 using Unique.Utilities;

@@ -1,7 +1,6 @@
 using CyveVik;
 using CyveVik.Avaya;
 using System;
-using Unique.AppShared;
 using Unique.DTO.Table.SwitchConnection;
 using Unique.SwitchAPI.Foundation.Switch;
 using Unique.Utilities;
@@ -16,7 +15,6 @@ namespace Unique.SwitchAPI.Avaya
     public class AvayaSwitchInstance : SwitchInstanceBase
     {
 
-        private Connection _sshClient;
         #region Switch Connection keys set flags
 
         private bool _SwitchConnectionsLoaded = false;
@@ -123,7 +121,7 @@ namespace Unique.SwitchAPI.Avaya
             req.SwitchUser = switchConnection.UserName;
             // The stored access code is decrypted only when the request is built.
             req.SwitchPassword = Scrambler.DecryptPassword(switchConnection.AccessCode);
-            req.SwitchConnectionIsWebRequest = switchConnection.ConnectionType == (int)ConnectionTypes.ICC;
+            req.SwitchConnectionIsWebRequest = switchConnection.ConnectionType == (int)ConnectionType.WebService;
             SetSshAuthentication(switchConnection, req);
             var passthroughConnection = GetPassthroughLogin();
             // The passthrough fields are copied only when a passthrough login exists and has an IP

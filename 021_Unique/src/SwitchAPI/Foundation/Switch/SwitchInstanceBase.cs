@@ -1,3 +1,5 @@
+using SwitchConnectionDTO = Unique.DTO.Table.SwitchConnection.DTOBasic;
+
 namespace Unique.SwitchAPI.Foundation.Switch
 {
     /// <summary>
@@ -44,6 +46,89 @@ namespace Unique.SwitchAPI.Foundation.Switch
                 ServiceLogHelper.UpdateMessage(message, level);
             else
                 System.Diagnostics.Trace.WriteLine(message);
+        }
+
+        /// <summary>
+        /// Writes a detail message to the service's status log (shown when the service logs in detail).
+        /// </summary>
+        public void LogDetailCES(string message)
+        {
+            LogCESMessage(message, Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.Detailed);
+        }
+
+        /// <summary>
+        /// The switch's connections (SwitchConnection rows) by their connection key (e.g. "Standard", "AvayaSMGR").
+        /// </summary>
+        public System.Collections.Generic.Dictionary<string, SwitchConnectionDTO> AllConnectionInfoDtos { get; set; } =
+            new System.Collections.Generic.Dictionary<string, SwitchConnectionDTO>(System.StringComparer.OrdinalIgnoreCase);
+
+        /// <summary>The main connection's address, port, client address and security protocol.</summary>
+        public string IPAddress { get; set; }
+        public string IPPort { get; set; }
+        public string ClientIPorHostName { get; set; }
+        public byte? SecurityProtocolType { get; set; }
+
+        /// <summary>True once a main connection has been set from a complete connection record.</summary>
+        public bool ConnectionInfoExists { get; set; }
+
+        /// <summary>Sets the plain password from a connection's stored access code.</summary>
+        public void SetPassword(byte[] accessCode)
+        {
+            Password = accessCode == null || accessCode.Length == 0 ? null : Unique.Utilities.Scrambler.DecryptPassword(accessCode);
+        }
+
+        /// <summary>
+        /// The login of the switch itself: its connection of the lowest priority number that is not
+        /// the passthrough login.
+        /// </summary>
+        public virtual SwitchConnectionDTO GetSwitchLogin()
+        {
+            SwitchConnectionDTO passthrough = GetPassthroughLogin();
+            return System.Linq.Enumerable.FirstOrDefault(System.Linq.Enumerable.OrderBy(
+                System.Linq.Enumerable.Where(AllConnectionInfoDtos.Values, c => c != passthrough), c => c.ConnectionPriority ?? int.MaxValue));
+        }
+
+        /// <summary>The passthrough login: the "Standard" connection, used for standard passthrough commands.</summary>
+        public virtual SwitchConnectionDTO GetPassthroughLogin()
+        {
+            SwitchConnectionDTO standard;
+            return AllConnectionInfoDtos.TryGetValue("Standard", out standard) && AllConnectionInfoDtos.Count > 1 ? standard : null;
+        }
+
+        /// <summary>True when the switch is reached through its passthrough login.</summary>
+        public virtual bool ConnectWithPassthrough
+        {
+            get { return GetPassthroughLogin() != null; }
+        }
+
+        /// <summary>Makes the switch login the main connection.</summary>
+        public virtual void Connect(bool isForSync)
+        {
+            SwitchConnectionDTO login = GetSwitchLogin();
+            if (!ModelHelper.AreConnectionFieldsFilledOut(login))
+                throw new Unique.Utilities.UniqueException("The switch " + Name + " has no complete switch connection.");
+            IPAddress = login.IPAddress;
+            IPPort = login.IPPort;
+            ClientIPorHostName = login.ClientIPorHostName ?? login.IPAddress;
+            UserName = login.UserName;
+            SetPassword(login.AccessCode);
+            SecurityProtocolType = login.SecurityProtocolType;
+            ConnectionInfoExists = true;
+        }
+
+        /// <summary>Details of the switch for log messages.</summary>
+        public virtual string GetDetails()
+        {
+            return Name;
+        }
+
+        /// <summary>Hands a connection's SSH authentication method to a request of the SSH library.</summary>
+        protected void SetSshAuthentication(SwitchConnectionDTO connection, CyveVik.RequestBase req, bool isPassthrough = false)
+        {
+            if (connection == null || !connection.SSHAuthenticationMethod.HasValue) return;
+            var method = (CyveVik.SshConnection.SshAuthenticationMethod)connection.SSHAuthenticationMethod.Value;
+            if (isPassthrough) req.PassthroughSshAuthenticationMethod = method;
+            else req.SwitchSshAuthenticationMethod = method;
         }
     }
 }
