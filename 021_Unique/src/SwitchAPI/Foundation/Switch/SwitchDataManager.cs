@@ -6,7 +6,7 @@ using Unique.Utilities;
 using DTOSwitch = Unique.DTO.Table.Switch.DTOBasic;
 using ConnectionDTO = Unique.DTO.Table.SwitchConnection.DTOBasic;
 using ConnectionSchema = Unique.DTO.Table.SwitchConnection.SchemaDef;
-using ConnectionKeyDTO = Unique.DTO.Table.SwitchConnectionKeyDefinition.DTOBasic;
+using ConnectionKeySchema = Unique.DTO.Table.SwitchConnectionKeyDefinition.SchemaDef;
 
 namespace Unique.SwitchAPI.Foundation.Switch
 {
@@ -19,7 +19,15 @@ namespace Unique.SwitchAPI.Foundation.Switch
         {
             var search = new Unique.Utilities.Search.Group();
             search.AddItemToSearch(new Unique.Utilities.Search.Item(new DTO.Table.Switch.SchemaName().FnSwitchType(), "=", (byte)switchType, DbType.Byte));
-            var keys = CommonQuery<ConnectionKeyDTO>.List(new Unique.Utilities.Search.Group()).ToDictionary(k => k.GUID, k => k.ConnectionKey);
+            var keys = new Dictionary<System.Guid, string>();
+            var daoManager = Unique.CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(null);
+            var cb = daoManager.CreateCommandBuilder();
+            cb.AddRawSQLText("SELECT " + ConnectionKeySchema.FdGUID + ", " + ConnectionKeySchema.FdConnectionKey + " FROM [" + ConnectionKeySchema.TableOrViewName + "]");
+            using (var cmd = cb.BuildDbCommand(true))
+            using (var reader = daoManager.ExecutionManager.ExecuteReader(cmd))
+            {
+                while (reader.Read()) keys[reader.GetGuid(0)] = reader.GetString(1);
+            }
 
             var switches = new List<T>();
             foreach (DTOSwitch dto in CommonQuery<DTOSwitch>.List(search).OrderBy(s => s.SwitchName))
