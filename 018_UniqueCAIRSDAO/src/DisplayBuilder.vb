@@ -756,8 +756,10 @@ Public Class DisplayBuilder
       If dbFld IsNot Nothing Then
         ' Only fields whose default is Zero get a column default. Columns without a field in the
         ' schema are left alone.
-        If dbFld.FieldDefaultValue = Utilities.DbFieldDefault.Zero Then
-          dc.DefaultValue = 0
+        ' A GUID column's zero is the empty GUID; a date column has no zero of its own here, so
+        ' it keeps no column default.
+        If dbFld.FieldDefaultValue = Utilities.DbFieldDefault.Zero AndAlso dc.DataType IsNot GetType(Date) Then
+          dc.DefaultValue = If(dc.DataType Is GetType(Guid), CObj(Guid.Empty), 0)
         End If
       End If
     Next
