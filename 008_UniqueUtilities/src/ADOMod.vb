@@ -293,7 +293,9 @@ Public Class ADOMod
             column.ExtendedProperties("Formula") = thisDBField.Formula
             column.ExtendedProperties("FormulaIsPersisted") = thisDBField.FormulaIsPersisted
         End If
-        If thisDBField.FieldDefaultValue <> DbFieldDefault.None Then
+        ' A default the column's type can't hold (the current date on a column other than a date, a
+        ' number zero on a GUID column) is not written.
+        If thisDBField.FieldDefaultValue <> DbFieldDefault.None AndAlso (thisDBField.FieldDefaultValue <> DbFieldDefault.TimeStamp OrElse column.DataType Is GetType(DateTime)) AndAlso Not (thisDBField.FieldDefaultValue = DbFieldDefault.NumberZero AndAlso column.DataType Is GetType(Guid)) Then
             CreateDefaultConstraint(tblNew, column, thisDBField.FieldDefaultValue)
         End If
     End Sub

@@ -33,7 +33,7 @@ Public Class PortalCallsByCallType
 
 		' Rows belong to a billing period, so parent filtering is by billing period GUID.
 		dbh.ParentGuidFieldName = View.PortalCallsByCallType.Fields.BillingPeriodGUID.ToString()
-		dbh.PrimarySortField = View.PortalCallsByCallType.Fields.ChargeType.ToString()
+		dbh.PrimarySortField = View.PortalCallsByCallType.Fields.Call_Type.ToString()
 		dbh.SourceSchema = New View.PortalCallsByCallType()
 		' Insert/update uses the list key as well, so no separate edit display exists.
 		dbh.Displays.InsertUpdate = Keys.PortalCallsByCallType.List
