@@ -557,7 +557,7 @@ namespace SqlServerStandIn
             Protected(() =>
             {
                 using var cmd = new NpgsqlCommand("SELECT definition FROM sys.tds_procedures WHERE lname = @l", _pg);
-                cmd.Parameters.AddWithValue("l", name.ToLowerInvariant());
+                cmd.Parameters.AddWithValue("l", name.TrimEnd().ToLowerInvariant()); // SQL Server matches a name whatever blanks trail it
                 definition = cmd.ExecuteScalar() as string;
             });
             if (definition == null) throw new TdsException(2812, $"Could not find stored procedure '{name}'.");
