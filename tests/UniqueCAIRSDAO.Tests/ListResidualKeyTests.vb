@@ -2,8 +2,9 @@ Imports Unique.Utilities
 Imports WindowsServiceController
 
 ''' <summary>
-''' Residual list mends: a list sorted on the column its view has, and a table default that the
-''' column's type can hold.
+''' Residual list mends: a list sorted on the column its view has, a list from a stored procedure
+''' (called by its name with a trailing blank, its query naming each joined column with its table),
+''' and a table default that the column's type can hold.
 ''' </summary>
 Public Class ListResidualKeyTests
     Implements IClassFixture(Of DaoTestDatabase), IDisposable
@@ -15,7 +16,7 @@ Public Class ListResidualKeyTests
         NewSession()
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings",
-                        "CallRecord", "PortalCallsByCallType")
+                        "CallRecord", "PortalCallsByCallType", "SetMain", "OrgData", "OrgTCOAssoc", "SetButton", "DirectoryLine", "NumberPlanListing", "BilledAssignment", "BilledAssignmentSetMainAssoc")
     End Sub
 
     Private Shared Sub NewSession()
@@ -32,6 +33,26 @@ Public Class ListResidualKeyTests
         WinServiceController.TransferControl(ms, True, False)
         Assert.Contains("Call_Type", CStr(ms.HashTable("OrderByClause")))
         Assert.NotNull(ms.HashTable("DataSet"))
+    End Sub
+
+    <Fact>
+    Public Sub NumbersWithoutCallsListTheTcosNumbersThatHadNoCalls()
+        Dim sp As New Unique.CAIRS.Common.Schema.StoredProcedure.TCONumberWithoutCall
+        DaoTestDatabase.Execute(m_db.ConnectionString, "IF OBJECT_ID('TCONumberWithoutCall', 'P') IS NOT NULL " & sp.GetDeleteStoredProcedureCommand())
+        DaoTestDatabase.Execute(m_db.ConnectionString, sp.GetStoredProcedureText())
+        Dim tco As Guid = Guid.NewGuid, org As Guid = Guid.NewGuid, setGuid As Guid = Guid.NewGuid, button As Guid = Guid.NewGuid, number As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO OrgData (GUID, Organization_Name) VALUES ('" & org.ToString & "', 'Ops')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO OrgTCOAssoc (GUID, OrgGUID, TCOGUID) VALUES (NEWID(), '" & org.ToString & "', '" & tco.ToString & "')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO SetMain (GUID, OrganizationGUID) VALUES ('" & setGuid.ToString & "', '" & org.ToString & "')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO SetButton (GUID, SetGUID) VALUES ('" & button.ToString & "', '" & setGuid.ToString & "')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO NumberPlanListing (GUID, NumberPlanGUID, Directory_Number) VALUES ('" & number.ToString & "', NEWID(), '4100')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO DirectoryLine (GUID, SetButtonGUID, NumberPlanListingGUID) VALUES (NEWID(), '" & button.ToString & "', '" & number.ToString & "')")
+
+        Dim ms As New ModelState("SPBillingNumbersWithoutCalls.LIST")
+        ms.HashTable("TCOGUID") = tco
+        ms.HashTable("IncludeNeverCalledNumbers") = True
+        WinServiceController.TransferControl(ms, True, False)
+        Assert.Equal({"4100"}, DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Directory_Number"))).ToArray)
     End Sub
 
     <Fact>
