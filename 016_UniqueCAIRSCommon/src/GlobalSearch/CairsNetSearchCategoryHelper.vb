@@ -75,9 +75,9 @@ Namespace GlobalSearch
                                                         New Manufacturer, New TypeOfService, New EquipmentReportCategory))
 
       Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Official_Account, "BillingAccount.LIST", _
-                             Me.GetAffectedByActionList(New BillingAccount, New Address, New BillingAccountCategory))
+                             Me.GetAffectedByActionList(New BillingAccount, New Actions.Address, New BillingAccountCategory))
       Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Unofficial_Account, "BillingAccount.LIST", _
-                             Me.GetAffectedByActionList(New BillingAccount, New Address, New BillingAccountCategory))
+                             Me.GetAffectedByActionList(New BillingAccount, New Actions.Address, New BillingAccountCategory))
 
       Call Me.SetProjectData(SearchCategoryDefinition.CategoryKey.Authorization_Code, "AuthorizationCodes.LIST", _
                              Me.GetAffectedByActionList(New AuthorizationCodes, New Switch, New BillingAccount, New Organization, New Subscribers, _
