@@ -13,6 +13,10 @@ Public Class SystemMetadataMain : Inherits DAOBase
 #Region " Settings "
 	Shared m_actionClass As Common.Actions.SystemMetadataMain
 
+	Public Sub New()
+		MyBase.New(Settings())
+	End Sub
+
 	Private Shared Function Settings() As DAOBase.DAOBaseHelper
 		m_actionClass = New Common.Actions.SystemMetadataMain
 		Dim helper As New DAOBase.DAOBaseHelper(m_actionClass, "System Metadata")
@@ -79,7 +83,7 @@ Public Class SystemMetadataMain : Inherits DAOBase
 	''' under JsonData.
 	''' </summary>
 	Private Sub GenerateSchema(p_modelState As Utilities.ModelState)
-		Dim g As New Meta.Util.Generate
+		Dim g As New Unique.CAIRS.Generate
 
 		AddHandler g.ProgressUpdate, AddressOf DefaultProgressUpdate
 		AddHandler g.ProgressComplete, AddressOf DefaultProgressComplete

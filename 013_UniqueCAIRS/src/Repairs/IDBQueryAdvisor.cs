@@ -10,7 +10,7 @@ namespace Unique.CUtil.Data
     /// The comparison operators that a query condition names (the repairs' SET and WHERE
     /// expressions).
     /// </summary>
-    public interface IDBQueryAdvisor
+    internal interface IDBQueryAdvisor
     {
         public enum Operator
         {
@@ -26,7 +26,7 @@ namespace Unique.CAIRS
     /// field's column name and the operator's SQL text go to the builder's string overloads, the
     /// value as a parameter.
     /// </summary>
-    public static class CommandBuilderOperatorExtensions
+    internal static class CommandBuilderOperatorExtensions
     {
         public static int? AddSQLSetExpression(this ICommandBuilder builder, DBField field, IDBQueryAdvisor.Operator op, object value, DbType dataType)
         {

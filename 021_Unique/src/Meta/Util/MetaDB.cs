@@ -57,6 +57,34 @@ namespace Unique.Meta.Util
             return row == null ? null : Unique.Meta.DBSchema.RootDefinition.DeserializeJSON(row, true);
         }
 
+        /// <summary>The stored links whose parent is of the category (SystemMetadataMain.LIST.Export).</summary>
+        public static List<Unique.DTO.Table.SystemMetadataAssociation.DTOBasic> LoadAssociationByParentCategory(SystemMetadataCategory category)
+        {
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            {
+                return db.Fetch<Unique.DTO.Table.SystemMetadataAssociation.DTOBasic>(
+                    "SELECT ParentCategory, ParentKey, ChildCategory, ChildKey FROM SystemMetadataAssociation WHERE ParentCategory = @0", (byte)category);
+            }
+        }
+
+        /// <summary>
+        /// SystemMetadataMain.UPDATE.Merge: merges the storage the client sends (CustomDTOValue, or
+        /// its JSON under CustomValueRaw) into the database; MediaFile names where it came from.
+        /// </summary>
+        public static void MergeStorage(Unique.Utilities.ModelState modelState, bool overrideLoad)
+        {
+            MetaJSONStorage storage = modelState.HashTable["CustomDTOValue"] as MetaJSONStorage;
+            if (storage == null)
+            {
+                string json = Unique.Utilities.StringManip.ObjectToString(modelState.HashTable["CustomValueRaw"]);
+                if (string.IsNullOrEmpty(json))
+                    throw new ApplicationException("No metadata was given to merge.");
+                storage = MetaJSONStorage.DeserializeJSON(json);
+            }
+            string source = Unique.Utilities.StringManip.ObjectToString(modelState.HashTable["MediaFile"]);
+            NewInternal(string.IsNullOrEmpty(source) ? "(Imported Metadata)" : source).MergeStorage(storage, overrideLoad, false, null);
+        }
+
         /// <summary>The stored row of the category and key, or null when there is none.</summary>
         public static MainDTOBasic LoadSingle(byte category, string metadataKey)
         {
