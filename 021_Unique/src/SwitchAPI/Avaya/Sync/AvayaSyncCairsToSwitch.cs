@@ -1,6 +1,5 @@
 using Unique.DTO.Table;
 using Unique.DTO.Simple;
-using Unique.ServiceManagerLogging;
 using Unique.Utilities;
 using Unique.Framework.StandardSets.Sync;
 
