@@ -81,6 +81,11 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = numeric, FUNCTION = sys.tds_date_add);
   END IF;
 END $$;
+-- MIN and MAX of a uniqueidentifier, which SQL Server takes
+CREATE OR REPLACE FUNCTION sys.tds_uuid_smaller(uuid, uuid) RETURNS uuid LANGUAGE sql IMMUTABLE STRICT AS 'SELECT CASE WHEN $1 <= $2 THEN $1 ELSE $2 END';
+CREATE OR REPLACE FUNCTION sys.tds_uuid_larger(uuid, uuid) RETURNS uuid LANGUAGE sql IMMUTABLE STRICT AS 'SELECT CASE WHEN $1 >= $2 THEN $1 ELSE $2 END';
+CREATE OR REPLACE AGGREGATE min(uuid) (SFUNC = sys.tds_uuid_smaller, STYPE = uuid, COMBINEFUNC = sys.tds_uuid_smaller, SORTOP = <, PARALLEL = SAFE);
+CREATE OR REPLACE AGGREGATE max(uuid) (SFUNC = sys.tds_uuid_larger, STYPE = uuid, COMBINEFUNC = sys.tds_uuid_larger, SORTOP = >, PARALLEL = SAFE);
 CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT clock_timestamp()::timestamp(3)';
 CREATE OR REPLACE FUNCTION getutcdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT (clock_timestamp() AT TIME ZONE ''utc'')::timestamp(3)';
 CREATE OR REPLACE FUNCTION sysdatetime() RETURNS timestamp LANGUAGE sql AS 'SELECT clock_timestamp()::timestamp';

@@ -41,17 +41,18 @@ Partial Public Class View
 
 	''' <summary>
 	''' Lists only fields marked GroupBy and skips any whose NameInView is in fieldsToExclude. The
-	''' keyword is always written, so the result only makes sense when at least one field qualifies.
+	''' keyword is written only when at least one field qualifies; otherwise the result is empty.
 	''' </summary>
 	Friend Shared Function CreateGroupByClause(ByVal viewFields As Utilities.DBFieldCollection, ByVal databaseType As Utilities.DBField.EnumDBType, Optional ByVal fieldsToExclude As Utilities.DBFieldCollection = Nothing) As String
 		Dim str As New System.Text.StringBuilder(1024)
-		str.Append([GROUPBY])
 		Dim addComma As Boolean
 		For Each fld As Utilities.DBField In viewFields
 			If fieldsToExclude Is Nothing OrElse Not fieldsToExclude.Contains(fld.NameInView) Then
 				If fld.SqlAggregateTypeValue = Utilities.DBField.SqlAggregateType.GroupBy Then
 					If addComma Then
 						str.Append(",")
+					Else
+						str.Append([GROUPBY])
 					End If
 					' Prefixes the table name only when the field asks for it and has one.
 					' Otherwise the bare column name is used, which must be unambiguous across the
