@@ -40,15 +40,18 @@ Partial Public Class View
 #End Region
 
 	''' <summary>
-	''' Lists only fields marked GroupBy and skips any whose NameInView is in fieldsToExclude. The
-	''' keyword is written only when at least one field qualifies; otherwise the result is empty.
+	''' Lists the fields marked GroupBy and skips any whose NameInView is in fieldsToExclude. Where
+	''' no field is marked GroupBy, the fields added with no aggregate that name a table column are
+	''' grouped (an expression field with no table is left out). The keyword is written only when
+	''' at least one field qualifies; otherwise the result is empty.
 	''' </summary>
 	Friend Shared Function CreateGroupByClause(ByVal viewFields As Utilities.DBFieldCollection, ByVal databaseType As Utilities.DBField.EnumDBType, Optional ByVal fieldsToExclude As Utilities.DBFieldCollection = Nothing) As String
 		Dim str As New System.Text.StringBuilder(1024)
 		Dim addComma As Boolean
+		Dim groupPlainFields As Boolean = Not viewFields.Exists(Function(f) f.SqlAggregateTypeValue = Utilities.DBField.SqlAggregateType.GroupBy)
 		For Each fld As Utilities.DBField In viewFields
 			If fieldsToExclude Is Nothing OrElse Not fieldsToExclude.Contains(fld.NameInView) Then
-				If fld.SqlAggregateTypeValue = Utilities.DBField.SqlAggregateType.GroupBy Then
+				If fld.SqlAggregateTypeValue = Utilities.DBField.SqlAggregateType.GroupBy OrElse (groupPlainFields AndAlso fld.SqlAggregateTypeValue = Utilities.DBField.SqlAggregateType.None AndAlso Not String.IsNullOrEmpty(fld.TableName)) Then
 					If addComma Then
 						str.Append(",")
 					Else
