@@ -1031,6 +1031,9 @@ Public Class ADOMod
         Else
             If isTextField Then
                 dbVal = Replace(fieldValue.ToString(), "'", "''")
+            ElseIf TypeOf fieldValue Is [Enum] Then
+                ' An enum member is written as its value (Equipment as 1), not its name.
+                dbVal = Convert.ChangeType(fieldValue, [Enum].GetUnderlyingType(fieldValue.GetType())).ToString()
             Else
                 dbVal = fieldValue.ToString()
             End If
@@ -1102,7 +1105,7 @@ Public Class ADOMod
                                             Optional ByVal IncludeBrackets As Boolean = True) As String
         Get
             ' The table name is prefixed outside the brackets and is not bracketed itself, as in
-            ' t.[Field].
+            ' t.[Field]. A field given as Table.Field is bracketed part by part, as [Table].[Field].
             Dim sbSend As New StringBuilder(128)
             If TableName <> String.Empty Then
                 sbSend.Append(TableName)
@@ -1110,6 +1113,7 @@ Public Class ADOMod
             End If
             If IncludeBrackets Then
                 sbSend.Append("[")
+                FieldNameToFormat = FieldNameToFormat.Replace(".", "].[")
             End If
             sbSend.Append(FieldNameToFormat)
             If IncludeBrackets Then

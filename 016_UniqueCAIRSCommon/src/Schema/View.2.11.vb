@@ -37,19 +37,19 @@ Namespace Schema
                Next
 
                builder.Append(FROM & request.TableName & INNERJOIN & parameter.TableName & [ON])
-               builder.Append(request.Fn(SwitchRequest.Fields.GUID) & EQUAL & parameter.Fn(SwitchRequestParameter.Fields.RequestGUID))
+               builder.Append(request.Fn(SwitchRequest.Fields.GUID, True) & EQUAL & parameter.Fn(SwitchRequestParameter.Fields.RequestGUID, True))
 
                ' The request's ScriptGUID picks the script whose parameter definitions supply the
                ' sort position.
-               builder.Append(INNERJOIN & script.TableName & [ON] & request.Fn(SwitchRequest.Fields.ScriptGUID))
-               builder.Append(EQUAL & script.Fn(SwitchScriptMain.Fields.GUID) & INNERJOIN & scriptparameter.TableName)
+               builder.Append(INNERJOIN & script.TableName & [ON] & request.Fn(SwitchRequest.Fields.ScriptGUID, True))
+               builder.Append(EQUAL & script.Fn(SwitchScriptMain.Fields.GUID, True) & INNERJOIN & scriptparameter.TableName)
                'This join is to ensure we only capture the scriptrequest parameters in the right order
-               builder.Append([ON] & script.Fn(SwitchScriptMain.Fields.GUID) & EQUAL & scriptparameter.Fn(SwitchScriptParameter.Fields.ScriptGUID))
+               builder.Append([ON] & script.Fn(SwitchScriptMain.Fields.GUID, True) & EQUAL & scriptparameter.Fn(SwitchScriptParameter.Fields.ScriptGUID, True))
                ' Matching on Parameter_Name as well as on the script keeps one row per request
                ' parameter. Joining on the script alone would pair each request parameter with
                ' every parameter of that script.
-               builder.Append([AND] & parameter.Fn(SwitchRequestParameter.Fields.Parameter_Name) & EQUAL)
-               builder.Append(scriptparameter.Fn(SwitchScriptParameter.Fields.Parameter_Name))
+               builder.Append([AND] & parameter.Fn(SwitchRequestParameter.Fields.Parameter_Name, True) & EQUAL)
+               builder.Append(scriptparameter.Fn(SwitchScriptParameter.Fields.Parameter_Name, True))
 
                Return builder.ToString
             End Get

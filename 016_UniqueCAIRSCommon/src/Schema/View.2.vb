@@ -102,7 +102,7 @@ Partial Public Class View
                 sb.Append(FROM + addressTypeSchema.TableName)
 
                 sb.Append(RIGHTOUTERJOIN + addressSchema.TableName + [ON])
-                sb.Append(addressTypeSchema.Fn(AddressType.Fields.GUID) + EQUAL + addressSchema.Fn(Address.Fields.Address_Type))
+                sb.Append(addressTypeSchema.Fn(AddressType.Fields.GUID, True) + EQUAL + addressSchema.Fn(Address.Fields.Address_Type, True))
 
                 sb.Append(" LEFT OUTER JOIN " + billingAccountAddressAssocSchema.TableName)
                 sb.Append(RIGHTOUTERJOIN + billingAccountSchema.TableName + [ON])
@@ -110,8 +110,8 @@ Partial Public Class View
                 ' This ON pairs the association with the billing account, and the next pairs the
                 ' address with that result. Reordering them changes which join each condition
                 ' closes.
-                sb.Append(billingAccountAddressAssocSchema.Fn(BillingAccountAddressAssoc.Fields.BillingAccountGUID) + EQUAL + billingAccountSchema.Fn(BillingAccount.Fields.GUID) + [ON])
-                sb.Append(addressSchema.Fn(Address.Fields.GUID) + EQUAL + billingAccountAddressAssocSchema.Fn(BillingAccountAddressAssoc.Fields.AddressGUID))
+                sb.Append(billingAccountAddressAssocSchema.Fn(BillingAccountAddressAssoc.Fields.BillingAccountGUID, True) + EQUAL + billingAccountSchema.Fn(BillingAccount.Fields.GUID, True) + [ON])
+                sb.Append(addressSchema.Fn(Address.Fields.GUID, True) + EQUAL + billingAccountAddressAssocSchema.Fn(BillingAccountAddressAssoc.Fields.AddressGUID, True))
 
                 Dim sqlQuery As String = sb.ToString()
 

@@ -49,7 +49,7 @@ Namespace Schema
                ' Inner joins: actions with no matching switch, and switches whose type matches no
                ' script, produce no rows.
                builder.Append(actionTable.TableName & INNERJOIN & switchTable.TableName & [ON] & actionTable.Fn(SwitchAction.Fields.SwitchGUID))
-               builder.Append(EQUAL & switchTable.Fn(Switch.Fields.GUID) & INNERJOIN & scriptMain.TableName & [ON])
+               builder.Append(EQUAL & switchTable.Fn(Switch.Fields.GUID, True) & INNERJOIN & scriptMain.TableName & [ON])
                builder.Append(switchTable.Fn(Switch.Fields.Switch_Type) & EQUAL & scriptMain.Fn(SwitchScriptMain.Fields.SwitchType))
                builder.Append(WHERE & scriptMain.Fn(SwitchScriptMain.Fields.IsPublic, False) & " = 1")
 

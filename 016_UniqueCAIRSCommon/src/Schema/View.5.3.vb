@@ -53,9 +53,9 @@ Namespace Schema
                builder.Append(WHERE)
                ' Correlated on the outer script row: 0 when the script has no association rows,
                ' and more than 1 when it has several.
-               builder.Append(scriptTable.Fn(SwitchScriptMain.Fields.GUID))
+               builder.Append(scriptTable.Fn(SwitchScriptMain.Fields.GUID, True))
                builder.Append("=")
-               builder.Append(script.Fn(SwitchScriptTableAssoc.Fields.ScriptGUID))
+               builder.Append(script.Fn(SwitchScriptTableAssoc.Fields.ScriptGUID, True))
                ' The alias must match the "IsAssigned" name given to the last field in GetFields.
                ' That field has no real column and is only filled by this subquery.
                builder.Append(") as IsAssigned")
@@ -68,9 +68,9 @@ Namespace Schema
                builder.Append(" LEFT OUTER JOIN ")
                builder.Append(script.TableName)
                builder.Append([ON])
-               builder.Append(scriptTable.Fn(SwitchScriptMain.Fields.GUID))
+               builder.Append(scriptTable.Fn(SwitchScriptMain.Fields.GUID, True))
                builder.Append("=")
-               builder.Append(script.Fn(SwitchScriptTableAssoc.Fields.ScriptGUID))
+               builder.Append(script.Fn(SwitchScriptTableAssoc.Fields.ScriptGUID, True))
 
 
                ' Scripts whose public flag is 0 are left out, as are rows where RelatedCAIRSTable

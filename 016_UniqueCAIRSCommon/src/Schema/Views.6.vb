@@ -74,23 +74,23 @@ Partial Public Class View
                 sb.Append(INNERJOIN)
                 sb.Append(schPath.TableName)
                 sb.Append([ON])
-                sb.Append(schCrossImportDetail.Fn(CrossImportDetail.Fields.ConnectionPathGUID))
+                sb.Append(schCrossImportDetail.Fn(CrossImportDetail.Fields.ConnectionPathGUID, True))
                 sb.Append(EQUAL)
-                sb.Append(schPath.Fn(ConnectionPath.Fields.GUID))
+                sb.Append(schPath.Fn(ConnectionPath.Fields.GUID, True))
 
                 sb.Append(INNERJOIN)
                 sb.Append(schTerminal.TableName)
                 sb.Append([ON])
-                sb.Append(schCrossImportDetail.Fn(CrossImportDetail.Fields.TerminalGUID))
+                sb.Append(schCrossImportDetail.Fn(CrossImportDetail.Fields.TerminalGUID, True))
                 sb.Append(EQUAL)
-                sb.Append(schTerminal.Fn(Terminal.Fields.GUID))
+                sb.Append(schTerminal.Fn(Terminal.Fields.GUID, True))
 
                 sb.Append(INNERJOIN)
                 sb.Append(schParent.TableName)
                 sb.Append([ON])
-                sb.Append(schPath.Fn(ConnectionPath.Fields.ConnectionGroupGUID))
+                sb.Append(schPath.Fn(ConnectionPath.Fields.ConnectionGroupGUID, True))
                 sb.Append(EQUAL)
-                sb.Append(schParent.Fn(ConnectionGroup.Fields.GUID))
+                sb.Append(schParent.Fn(ConnectionGroup.Fields.GUID, True))
                 Return sb.ToString
             End Get
         End Property
@@ -203,9 +203,9 @@ Partial Public Class View
                 ' repeats the home site does not produce a duplicate row.
                 sb.Append(SQLInnerJoin(schConnectionGroup.TableName, schConnectionGroup.Fn(ConnectionGroup.Fields.GUID, False), schConnectionGroupSiteAssoc.TableName, schConnectionGroupSiteAssoc.Fn(ConnectionGroupSiteAssoc.Fields.ConnectionGroupGUID, False), True))
                 sb.Append([AND])
-                sb.Append(schConnectionGroup.Fn(ConnectionGroup.Fields.SiteGUID))
+                sb.Append(schConnectionGroup.Fn(ConnectionGroup.Fields.SiteGUID, True))
                 sb.Append(" <> ")
-                sb.Append(schConnectionGroupSiteAssoc.Fn(ConnectionGroupSiteAssoc.Fields.SiteGUID))
+                sb.Append(schConnectionGroupSiteAssoc.Fn(ConnectionGroupSiteAssoc.Fields.SiteGUID, True))
 
                 ' UNION ALL matches columns by position. This branch walks the same ViewFields in
                 ' the same order, so adding, removing or reordering a field in GetFields changes
