@@ -60,7 +60,7 @@ Partial Public Class View
                 strSql.Append([AND])
                 ' MAX over the outer table's Action_Date is the group's latest date, and it is
                 ' compared with each inner row's date.
-                strSql.Append(ADOMod.SQLCompareFieldExpr(t_Hist.Fn(LatePaymentActionHistory.Fields.Action_Date), "MAX(" + t_Hist.Fn(LatePaymentActionHistory.Fields.Action_Date, True) + ")", "", "=", ""))
+                strSql.Append(ADOMod.SQLCompareFieldExpr(t_Hist.Fn(LatePaymentActionHistory.Fields.Action_Date), "MAX(" + t_Hist.Fn(LatePaymentActionHistory.Fields.Action_Date, True) + ")", "", "=", "", False))
                 strSql.Append(") AS ")
                 strSql.Append(ccfield.NameInView)
 

@@ -93,7 +93,7 @@ Namespace Schema
                     Dim Cpgm As New CallPickUpGroupMember
 
                     Dim Results As New StringBuilder(1024)
-                    Results.Append(CreateSelectClause(ViewFields, databaseType))
+                    Results.Append(CreateSelectClause(ViewFields, databaseType, Nothing, Nothing, False, True))
                     Results.Append(FROM)
 
                     ' Because this is an inner join, a member row without its group contributes no

@@ -170,7 +170,8 @@ Partial Public Class View
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.TerminalLinkGUID), Fields.TerminalLinkGUID.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.AppearanceBayNumber), Fields.AppearanceBayNumber.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.PerformBy), Fields.PerformBy.ToString)
-      m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Plan), Fields.Plan.ToString)
+      ' PLAN is a reserved word, so the column and its name in the view are bracketed.
+      m_DbFields.Add(New DBField(CrossConnect.TableName, "[" & Fields.Plan.ToString & "]", "[" & Fields.Plan.ToString & "]", GetType(String)))
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Working), Fields.Working.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.TerminalName), Fields.TerminalName.ToString)
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.ParentConnectivityGuid), Fields.ParentConnectivityGuid.ToString)

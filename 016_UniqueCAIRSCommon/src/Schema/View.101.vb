@@ -328,7 +328,7 @@ Partial Public Class View
 
                 Dim FromQuery As New StringBuilder(1500)
 
-                FromQuery.Append(View.CreateSelectClause(ViewFields, databaseType))
+                FromQuery.Append(View.CreateSelectClause(ViewFields, databaseType, Nothing, Nothing, False, True))
                 FromQuery.Append(FROM)
 
                 ' The inner join on DialCodeGUID drops association rows with no matching dial

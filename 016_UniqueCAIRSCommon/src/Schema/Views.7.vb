@@ -275,7 +275,8 @@ Partial Public Class View
             m_DbFields.Add(New DBField("SwitchFeaturesDetailed", View.SwitchFeaturesDetailed.Fields.Delete_Feature_Code.ToString, Fields.Delete_Feature_Code.ToString, GetType(String)))
             ' Column the switch sync DAOs (018) name; no table behind this view holds it, so it is NULL.
             m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CODE.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.Column.ToString, GetType(Int32)))
+            ' COLUMN is a reserved word, so its name is bracketed.
+            m_DbFields.Add(New DBField(String.Empty, "NULL", "[" & Fields.Column.ToString & "]", GetType(Int32)))
             m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.DisplayOption.ToString, GetType(String)))
             m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.DisplayText.ToString, GetType(String)))
             m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.ExternalData.ToString, GetType(String)))

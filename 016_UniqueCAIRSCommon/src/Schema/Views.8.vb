@@ -14,7 +14,11 @@ Partial Public Class View
     ''' <summary>Provided the approval status of each project's RM assigned to the project's site.</summary>
     ''' <remarks>This view might only work between Resource Managers but not between RM's and their corresponding Resources.</remarks>
     Partial Public Class WorkProjectRMApprovalList
-        Implements IClsDatabaseView, IClsDataDefinition
+        Implements IClsDatabaseView, IClsDataDefinition, IClsDependentViews
+        ''' <summary>The packages' counts are read from WorkPackageList, which no field names as its table.</summary>
+        Public Function DependentViews() As List(Of IClsDatabaseView) Implements IClsDependentViews.DependentViews
+            Return New List(Of IClsDatabaseView) From {New WorkPackageList}
+        End Function
         ''' <summary>
         ''' Builds one row per project that has at least one package, with counts of its packages by
         ''' RM approval status and the RM for the project's switch, or failing that, its site.
