@@ -81,6 +81,25 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = numeric, FUNCTION = sys.tds_date_add);
   END IF;
 END $$;
+-- datetime minus datetime is a datetime on SQL Server, so CAST(d1 - d2 AS INT) gives the days between them (rounded to
+-- the nearest day, as a datetime converts to int)
+CREATE OR REPLACE FUNCTION sys.tds_interval_int(interval) RETURNS integer LANGUAGE sql IMMUTABLE STRICT AS 'SELECT round(extract(epoch FROM $1) / 86400)::integer';
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_cast WHERE castsource = 'interval'::regtype AND casttarget = 'integer'::regtype) THEN
+    CREATE CAST (interval AS integer) WITH FUNCTION sys.tds_interval_int(interval);
+  END IF;
+END $$;
+-- '' where SQL Server converts it to the type of the value beside it (COALESCE(number, '') gives 0, a date 1900-01-01)
+CREATE OR REPLACE FUNCTION sys.tds_blank(anyelement) RETURNS anyelement LANGUAGE plpgsql IMMUTABLE AS $$
+DECLARE r ALIAS FOR $0;
+BEGIN
+  EXECUTE format('SELECT CAST(%L AS %s)', CASE
+    WHEN pg_typeof($1) IN ('smallint'::regtype, 'integer'::regtype, 'bigint'::regtype, 'numeric'::regtype, 'real'::regtype, 'double precision'::regtype, 'money'::regtype) THEN '0'
+    WHEN pg_typeof($1) = 'boolean'::regtype THEN 'false'
+    WHEN pg_typeof($1) IN ('timestamp without time zone'::regtype, 'date'::regtype) THEN '1900-01-01'
+    ELSE '' END, pg_typeof($1)) INTO r;
+  RETURN r;
+END $$;
 -- MIN and MAX of a uniqueidentifier, which SQL Server takes
 CREATE OR REPLACE FUNCTION sys.tds_uuid_smaller(uuid, uuid) RETURNS uuid LANGUAGE sql IMMUTABLE STRICT AS 'SELECT CASE WHEN $1 <= $2 THEN $1 ELSE $2 END';
 CREATE OR REPLACE FUNCTION sys.tds_uuid_larger(uuid, uuid) RETURNS uuid LANGUAGE sql IMMUTABLE STRICT AS 'SELECT CASE WHEN $1 >= $2 THEN $1 ELSE $2 END';
@@ -138,6 +157,10 @@ CREATE OR REPLACE FUNCTION datediff(text, timestamp, timestamp) RETURNS integer 
     WHEN 'millisecond' THEN floor(extract(epoch FROM $3 - $2) * 1000) WHEN 'ms' THEN floor(extract(epoch FROM $3 - $2) * 1000)
     ELSE $3::date - $2::date END::integer $$;
 -- a number where DATEADD/DATEDIFF take a date counts days from 1900-01-01 (DATEDIFF(dd, 0, x))
+CREATE OR REPLACE FUNCTION datename(text, timestamp) RETURNS citext LANGUAGE sql IMMUTABLE AS $$
+  SELECT CASE lower($1) WHEN 'month' THEN to_char($2, 'FMMonth') WHEN 'mm' THEN to_char($2, 'FMMonth') WHEN 'm' THEN to_char($2, 'FMMonth')
+    WHEN 'weekday' THEN to_char($2, 'FMDay') WHEN 'dw' THEN to_char($2, 'FMDay') WHEN 'w' THEN to_char($2, 'FMDay')
+    ELSE datepart($1, $2)::text END::citext $$;
 CREATE OR REPLACE FUNCTION datediff(text, integer, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT datediff($1, TIMESTAMP '1900-01-01' + $2 * INTERVAL '1 day', $3) $$;
 CREATE OR REPLACE FUNCTION datediff(text, timestamp, integer) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT datediff($1, $2, TIMESTAMP '1900-01-01' + $3 * INTERVAL '1 day') $$;
 CREATE OR REPLACE FUNCTION dateadd(text, numeric, integer) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$ SELECT dateadd($1, $2, TIMESTAMP '1900-01-01' + $3 * INTERVAL '1 day') $$;

@@ -641,12 +641,48 @@ namespace SqlServerStandIn
                 foreach (var d in node.Parameters.Skip(name == "dateadd" ? 2 : 1).OfType<IntegerLiteral>())
                     Replace(d, () => "(timestamp '1900-01-01' + interval '1 day' * " + d.Value + ")");
             }
+            if (name == "isnull") BlankAsTypeOfOther(node.Parameters);
             if (name == "count" && node.OverClause == null)
                 Replace(node, () => "CAST(" + Emit(node) + " AS integer)");
             // CONCAT as || of the texts (NULL as empty): PostgreSQL's concat is not immutable, so a computed
             // column could not use it
             if (name == "concat" && node.Parameters.Count > 0)
                 Replace(node, () => "(" + string.Join(" || ", node.Parameters.Select(p => "coalesce(CAST(" + Emit(p) + " AS text), '')")) + ")");
+        }
+
+        public override void Visit(CoalesceExpression node) => BlankAsTypeOfOther(node.Expressions);
+
+        // PIVOT over a derived table: the aggregate of the value column for each listed value of the pivot column,
+        // grouped by the derived table's other columns
+        public override void Visit(PivotedTableReference node)
+        {
+            Replace(node, () =>
+            {
+                var src = node.TableReference as QueryDerivedTable;
+                if (!(src?.QueryExpression is QuerySpecification spec) || src.Alias == null || node.Alias == null)
+                    throw new TdsException(50000, "PIVOT over other than a named derived table is not supported by the SQL Server stand-in.");
+                string Last(ColumnReferenceExpression c) => c.MultiPartIdentifier.Identifiers.Last().Value;
+                string pivot = Last(node.PivotColumn), value = Last(node.ValueColumns[0]);
+                string from = Ident(src.Alias.Value) + ".";
+                var groups = spec.SelectElements.OfType<SelectScalarExpression>()
+                    .Select(e => e.ColumnName?.Value ?? (e.Expression is ColumnReferenceExpression c ? Last(c) : null))
+                    .Where(n => n != null && !n.Equals(pivot, StringComparison.OrdinalIgnoreCase) && !n.Equals(value, StringComparison.OrdinalIgnoreCase))
+                    .Select(n => from + Ident(n)).ToList();
+                string agg = node.AggregateFunctionIdentifier.Identifiers.Last().Value;
+                var pivoted = node.InColumns.Select(v => agg + "(CASE WHEN " + from + Ident(pivot) + " = '" + v.Value.Replace("'", "''") + "' THEN "
+                    + from + Ident(value) + " END) AS " + Ident(v.Value));
+                return "(SELECT " + string.Join(", ", groups.Concat(pivoted)) + " FROM " + Emit(src)
+                    + (groups.Count > 0 ? " GROUP BY " + string.Join(", ", groups) : "") + ") AS " + Ident(node.Alias.Value);
+            });
+        }
+
+        // '' beside a value takes that value's type, as SQL Server converts it (0 for a number, 1900-01-01 for a date)
+        void BlankAsTypeOfOther(IList<ScalarExpression> args)
+        {
+            var other = args.FirstOrDefault(a => !(a is Literal));
+            if (other == null) return;
+            foreach (var blank in args.OfType<StringLiteral>().Where(x => x.Value.Length == 0))
+                Replace(blank, () => "sys.tds_blank(" + Emit(other) + ")");
         }
 
         public override void Visit(ConvertCall node)
