@@ -422,12 +422,12 @@ Partial Public Class View
                 ' BilledAssignmentItemLastRunDate. That view is built only from recurring billing
                 ' rows, so items never billed on a recurring basis do not appear.
                 creator.Append(SQLInnerJoin(eqipservAssignTbl.TableName, eqipservAssignTbl.Fn(EquipmentServiceAssignedItem.Fields.GUID), lastRunDateTbl.ViewName, lastRunDateTbl.Fn(BilledAssignmentItemLastRunDate.Fields.GUID)))
-                creator.Append(CreateGroupByClause(Me.ViewFields, databaseType))
+                Dim groupList As String = CreateGroupByClause(Me.ViewFields, databaseType)
+                creator.Append(groupList)
                 ' Billed_Date is added to the grouping so the HAVING below may refer to it, since
                 ' SQL rejects a HAVING on a column that is neither grouped nor aggregated. Each
-                ' distinct billed date per item becomes its own group. The leading comma relies on
-                ' CreateGroupByClause having already written at least one column.
-                creator.Append("," + BilledHistoryTbl.Fn(BilledHistory.Fields.Billed_Date, True))
+                ' distinct billed date per item becomes its own group.
+                creator.Append(If(groupList = String.Empty, GROUPBY, ",") + BilledHistoryTbl.Fn(BilledHistory.Fields.Billed_Date, True))
                 ' HAVING compares each group's billed date against the item's Last_Run_Date from
                 ' BilledAssignmentItemLastRunDate, so only groups that pass the comparison reach
                 ' the result and feed Last_Bill_Date.
@@ -541,23 +541,7 @@ Partial Public Class View
                 creator.Append(SQLInnerJoin(tblEquipServItem.TableName, tblEquipServItem.Fn(EquipmentServiceItem.Fields.GUID), tblEquipServAssignItem.TableName, tblEquipServAssignItem.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID)))
 
                 'bug 13789
-                isFirstField = False
-                ' isFirstField is reset just above because the select loop left it True. Without
-                ' the reset the GROUP BY list would start with a comma.
-                creator.Append(GROUPBY)
-                For Each DbField In Me.ViewFields
-                    ' Only fields marked GroupBy are listed, so every other field has to carry an
-                    ' aggregate. If no field is marked GroupBy, the query ends in a bare GROUP BY.
-                    If DbField.SqlAggregateTypeValue = SqlAggregateType.GroupBy Then
-                        If isFirstField Then
-                            creator.Append(",")
-                        End If
-                        ' Grouping uses the table column rather than the view alias, because SQL
-                        ' cannot group by an alias defined in the same SELECT.
-                        creator.Append(DbField.TableName + "." + DbField.PermName)
-                        isFirstField = True
-                    End If
-                Next
+                creator.Append(CreateGroupByClause(Me.ViewFields, databaseType))
                 Return creator.ToString
             End Get
         End Property
