@@ -12,4 +12,6 @@ Public Enum SQLAggregateFunction
     ' DISTINCT list, and a bit column selected as it is: both are written without a function name.
     Distinct
     ReturnBitAsSelectField
+    ' COUNT_BIG, the bigint count (018 BillDelivery's bill count).
+    CountBig
 End Enum

@@ -117,13 +117,13 @@ Public Class BillDelivery
     ''' created on three dates gets RowNumber 1 on the newest.
     ''' </summary>
     Private Sub BuildListQuery_AddAccountStatusNoCTE(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema)
-        Dim accountNumberField As String = sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountNumber, False)
-        Dim dateCreatedField As String = sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.DateCreated, False)
+        Dim accountNumberField As String = sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.BillingAccountGUID, False)
+        Dim dateCreatedField As String = sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.Date_Applied, False)
         sqlBuilder.AddRawSQLText("(")
         sqlBuilder.AddSelectClause()
         sqlBuilder.AddRawSQLText(accountNumberField)
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountStatusId, False))
+        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.Status, False))
         sqlBuilder.AddCommaToSQLText()
         Dim partitionFields As New List(Of String)
         partitionFields.Add(accountNumberField)
@@ -147,20 +147,20 @@ Public Class BillDelivery
         fields.Add(DAODataCommand.SelectField.Create("CAST (0 AS BIT)", "Selected", SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), SQLAggregateFunction.None))
         ' COUNT_BIG counts the bills in each cycle and category group, shown as "Bills".
-        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, True), "Bills", SQLAggregateFunction.CountBig))
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.GUID, True), "Bills", SQLAggregateFunction.CountBig))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.CategoryGUID, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccountCategory.TableName,
-                                                              sch.BillingAccountCategory.Fn(Schema.BillingAccountCategory.Fields.Name, False), SQLAggregateFunction.None))
+                                                              sch.BillingAccountCategory.Fn(Schema.BillingAccountCategory.Fields.Category, False), SQLAggregateFunction.None))
         ' Shows the first due date as month name, a space, then the day, for example "March
-        ' 5", with no year. The text keeps the DateFirstBillDue column name.
-        Dim startDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.DateFirstBillDue, True)
+        ' 5", with no year. The text keeps the Billing_Date column name.
+        Dim startDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.Billing_Date, True)
         Dim fnStartMonth As New DAOSqlFunction(New System.Text.StringBuilder)
         fnStartMonth.DateName(DateInterval.Month, startDate)
         fnStartMonth.AddPlusSpacePlus()
         fnStartMonth.DateName(DateInterval.Day, startDate)
         fields.Add(DAODataCommand.SelectField.Create(fnStartMonth.ToString(),
                                                               sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.
-                                                                                      Schema.BillingCyclePlan.Fields.DateFirstBillDue, False), SQLAggregateFunction.None))
+                                                                                      BillingCyclePlan.Fields.Billing_Date, False), SQLAggregateFunction.None))
         Dim endDate As String = sch.BillingCyclePlan.Fn(Unique.CAIRS.Common.Schema.BillingCyclePlan.Fields.Due_Date, True)
         Dim fnEndMonth As New DAOSqlFunction(New System.Text.StringBuilder)
         fnEndMonth.DateName(DateInterval.Month, endDate)
@@ -177,17 +177,17 @@ Public Class BillDelivery
         List(Of DAODataCommand.ISelectField)
 
         Dim fields As New List(Of DAODataCommand.ISelectField)
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAccountId, False), SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, True),
-                                                     sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.OwnerBillNumber, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.GUID, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.GUID, True),
+                                                     sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BilledHistoryGUID, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number, False), SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Name, False), SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.FirstLine, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Address_Label, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Street, False), SQLAggregateFunction.None))
         fields.Add(DAODataCommand.SelectField.CreateWithTable(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), SQLAggregateFunction.None))
-        ' Folder generation ids are shown under the folder name aliases. They are NULL when
+        ' Folder names are shown under the folder name aliases. They are NULL when
         ' the left joins find no folder.
-        fields.Add(DAODataCommand.SelectField.Create(sch.BillingAccountFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.GenerationId, True), sch.BillingAccountFolderAssoc.FnFakeAccountFolderName, SQLAggregateFunction.None))
-        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.GenerationId, True), sch.BilledHistoryFolderAssoc.FnFakeBillFolderName, SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.Create(sch.BillingAccountFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.Folder_Name, True), sch.BillingAccountFolderAssoc.FnFakeAccountFolderName, SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.Folder_Name, True), sch.BilledHistoryFolderAssoc.FnFakeBillFolderName, SQLAggregateFunction.None))
         ' Every row starts with an empty string in this column, because the query does not
         ' compute it.
         fields.Add(DAODataCommand.SelectField.Create("''", sch.BilledHistory.FnFakeFoundBillFile, SQLAggregateFunction.None))
@@ -205,17 +205,17 @@ Public Class BillDelivery
     ''' </summary>
     Private Sub BuildListQuery_AddFromClause(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema, ByVal forDetail As Boolean)
         sqlBuilder.AddFromClause()
-        sqlBuilder.AddInnerJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), sch.BillingCyclePlan.TableName, sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.BillingCyclePlanId, False), True, Nothing, False)
-        sqlBuilder.AddLeftOuterJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountNumber, False),
-                                    sch.BillingAccountFolderAssoc.TableName, sch.BillingAccountFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.OwnerAccountNumber, False), False, Nothing, False)
-        sqlBuilder.AddLeftOuterJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, False),
-                                    sch.BilledHistoryFolderAssoc.TableName, sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.OwnerBillNumber, False), False, Nothing, False)
-        ' BillingAccountNumber is matched to BillingAccountId, not to the account number
+        sqlBuilder.AddInnerJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, False), sch.BillingCyclePlan.TableName, sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.GUID, False), True, Nothing, False)
+        sqlBuilder.AddLeftOuterJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountGUID, False),
+                                    sch.BillingAccountFolderAssoc.TableName, sch.BillingAccountFolderAssoc.Fn(BillingAccountFolderAssoc.Fields.BillingAccountGUID, False), False, Nothing, False)
+        sqlBuilder.AddLeftOuterJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.GUID, False),
+                                    sch.BilledHistoryFolderAssoc.TableName, sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BilledHistoryGUID, False), False, Nothing, False)
+        ' The bill's account GUID is matched to the account's GUID, not to the account number
         ' column.
-        sqlBuilder.AddInnerJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountNumber, False), sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAccountId, False), False, Nothing, False)
-        sqlBuilder.AddLeftOuterJoin(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAccountCategoryId, False), sch.BillingAccountCategory.TableName, sch.BillingAccountCategory.Fn(Unique.CAIRS.Common.Schema.BillingAccountCategory.Fields.BillingAccountCategoryId, False), False, Nothing, False)
+        sqlBuilder.AddInnerJoin(sch.BilledHistory.TableName, sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountGUID, False), sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.GUID, False), False, Nothing, False)
+        sqlBuilder.AddLeftOuterJoin(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.CategoryGUID, False), sch.BillingAccountCategory.TableName, sch.BillingAccountCategory.Fn(Unique.CAIRS.Common.Schema.BillingAccountCategory.Fields.GUID, False), False, Nothing, False)
         If forDetail Then
-            sqlBuilder.AddLeftOuterJoin(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.PaySiteAddressId, False), sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.BusinessAddressId, False), False, Nothing, False)
+            sqlBuilder.AddLeftOuterJoin(sch.BillingAccount.TableName, sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.BillingAddressGUID, False), sch.Address.TableName, sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.GUID, False), False, Nothing, False)
         End If
     End Sub
 
@@ -226,13 +226,13 @@ Public Class BillDelivery
     ''' </summary>
     Private Sub BuildListQuery_AddNonClosedAccountOnlySearch(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema)
         sqlBuilder.AddWhereClause()
-        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountNumber, True))
+        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountGUID, True))
         sqlBuilder.AddRawSQLText(" NOT IN ")
         sqlBuilder.AddRawSQLText("(")
         sqlBuilder.AddSelectClause()
         sqlBuilder.AddRawSQLText(sch.ClosedAccountCTE)
         sqlBuilder.AddRawSQLText(".")
-        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountNumber, False))
+        sqlBuilder.AddRawSQLText(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.BillingAccountGUID, False))
         sqlBuilder.AddFromClause()
         BuildListQuery_AddAccountStatusNoCTE(sqlBuilder, sch)
         sqlBuilder.AddRawSQLText(" AS ")
@@ -244,7 +244,7 @@ Public Class BillDelivery
         sqlBuilder.AddAndClause()
         sqlBuilder.AddRawSQLText(sch.ClosedAccountCTE)
         sqlBuilder.AddRawSQLText(".")
-        sqlBuilder.AddSQLExpression(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.AccountStatusId, False), "=", CByte(2), DbType.Byte)
+        sqlBuilder.AddSQLExpression(sch.AccountStatusManagement.Fn(Schema.AccountStatusManagement.Fields.Status, False), "=", CByte(2), DbType.Byte)
         sqlBuilder.AddRawSQLText(")")
     End Sub
 
@@ -269,11 +269,11 @@ Public Class BillDelivery
         sqlBuilder.AddGroupByClause()
         sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingCyclePlanGUID, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, True))
+        sqlBuilder.AddRawSQLText(sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.CategoryGUID, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BillingAccountCategory.Fn(Schema.BillingAccountCategory.Fields.Name, True))
+        sqlBuilder.AddRawSQLText(sch.BillingAccountCategory.Fn(Schema.BillingAccountCategory.Fields.Category, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.DateFirstBillDue, True))
+        sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.Billing_Date, True))
         sqlBuilder.AddCommaToSQLText()
         sqlBuilder.AddRawSQLText(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.Due_Date, True))
     End Sub
@@ -281,9 +281,9 @@ Public Class BillDelivery
     Private Sub BuildListQuery_AddOrderByForSummary(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema,
                                          ByVal p_modelState As ModelState)
         Dim sortFields As New List(Of DAODataCommand.SortItem)
-        ' Sorting uses the raw DateLastBillDue, so the order is by date, not by the formatted
+        ' Sorting uses the raw Due_Date, so the order is by date, not by the formatted
         ' text.
-        sortFields.Add(New DAODataCommand.SortItem(sch.BilledHistory.Fn(BilledHistory.Fields.BillingAccountCategoryId, True)))
+        sortFields.Add(New DAODataCommand.SortItem(sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.CategoryGUID, True)))
         sortFields.Add(New DAODataCommand.SortItem(sch.BillingCyclePlan.Fn(Schema.BillingCyclePlan.Fields.Due_Date, True)))
         sqlBuilder.AddOrderByFromSortList(sortFields)
     End Sub
@@ -291,8 +291,8 @@ Public Class BillDelivery
     Private Sub BuildListQuery_AddOrderByForDetail(ByVal sqlBuilder As ICommandBuilder, ByVal sch As ListSchema,
                                                    ByVal p_modelState As ModelState)
         Dim sortFields As New List(Of DAODataCommand.SortItem)
-        sortFields.Add(New DAODataCommand.SortItem(sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Name, True)))
-        sortFields.Add(New DAODataCommand.SortItem(sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.FirstLine, True)))
+        sortFields.Add(New DAODataCommand.SortItem(sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Address_Label, True)))
+        sortFields.Add(New DAODataCommand.SortItem(sch.Address.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Street, True)))
         sortFields.Add(New DAODataCommand.SortItem(sch.BillingAccount.Fn(Unique.CAIRS.Common.Schema.BillingAccount.Fields.Account_Number, True)))
         sqlBuilder.AddOrderByFromSortList(sortFields)
     End Sub
@@ -366,7 +366,7 @@ Public Class BillDelivery
         sqlBuilder.AddWhereClause()
         ' The bill number is unqualified here because the UPDATE names a single table; the
         ' subquery qualifies it.
-        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, False))
+        sqlBuilder.AddRawSQLText(sch.BilledHistory.Fn(BilledHistory.Fields.GUID, False))
         sqlBuilder.AddRawSQLText(" IN (")
         BuildListQuery_AddSelectClauseForUpdate(sqlBuilder, sch)
         BuildListQuery_AddFromClause(sqlBuilder, sch, True)
@@ -387,8 +387,8 @@ Public Class BillDelivery
         List(Of DAODataCommand.ISelectField)
 
         Dim fields As New List(Of DAODataCommand.ISelectField)
-        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.BillNumber, True),
-                                                     sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.OwnerBillNumber, False), SQLAggregateFunction.None))
+        fields.Add(DAODataCommand.SelectField.Create(sch.BilledHistory.Fn(BilledHistory.Fields.GUID, True),
+                                                     sch.BilledHistoryFolderAssoc.Fn(BilledHistoryFolderAssoc.Fields.BilledHistoryGUID, False), SQLAggregateFunction.None))
 
         sqlBuilder.AddSelectClauseWithFieldList(fields, False)
         Return fields
@@ -416,7 +416,7 @@ Public Class BillDelivery
         Dim sch As New ListSchema()
         Dim dtNewSentDate As Nullable(Of Date) = Nothing
         Dim updateSentDate As Boolean = False
-        Dim fieldSentDate As String = sch.BilledHistory.Fn(BilledHistory.Fields.DateSent, False)
+        Dim fieldSentDate As String = sch.BilledHistory.Fn(BilledHistory.Fields.PrintedOn, False)
         If p_modelState.HashTable.Contains(fieldSentDate) Then
             updateSentDate = True
             dtNewSentDate = ConvHelper.TryDate(p_modelState.HashTable.Item(fieldSentDate))
@@ -424,7 +424,7 @@ Public Class BillDelivery
 
         Dim dtNewConfirmationDate As Nullable(Of Date) = Nothing
         Dim updateConfirmationDate As Boolean = False
-        Dim fieldConfirmationDate As String = sch.BilledHistory.Fn(BilledHistory.Fields.DateOfficeReceived, False)
+        Dim fieldConfirmationDate As String = sch.BilledHistory.Fn(BilledHistory.Fields.DeliveredOn, False)
         If p_modelState.HashTable.Contains(fieldConfirmationDate) Then
             updateConfirmationDate = True
             dtNewConfirmationDate = ConvHelper.TryDate(p_modelState.HashTable.Item(fieldConfirmationDate))

@@ -771,7 +771,9 @@ Friend Class DAOCommandBuilder
     Public Sub AddAggregateFieldWithoutRename(ByVal fieldName As String, ByVal sqlFunction As SQLAggregateFunction) Implements ICommandBuilderBase.AddAggregateFieldWithoutRename
         ' The enum member name from ToString is written as the function name. None and Distinct
         ' write only the parentheses.
-        If sqlFunction <> SQLAggregateFunction.None AndAlso sqlFunction <> SQLAggregateFunction.Distinct Then
+        If sqlFunction = SQLAggregateFunction.CountBig Then
+            AddRawSQLText("COUNT_BIG")
+        ElseIf sqlFunction <> SQLAggregateFunction.None AndAlso sqlFunction <> SQLAggregateFunction.Distinct Then
             AddRawSQLText(sqlFunction.ToString)
         End If
         AddRawSQLText("(")
