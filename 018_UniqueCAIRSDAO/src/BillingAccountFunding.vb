@@ -158,7 +158,7 @@ Public Class BillingAccountFunding
     cmdBuilder.AddFromClause()
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.TableName)
     cmdBuilder.AddWhereClause()
-    cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID), " = ", billingAccountFundingGUID, DbType.Guid)
+    cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.GUID), " = ", billingAccountFundingGUID, DbType.Guid)
 
     Return cmdBuilder.BuildDbCommand
   End Function
@@ -209,8 +209,8 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(fundedAssocSchema.FnAvailableAllotment & " = " & fundedAssocSchema.FnAvailableAllotment & " + ")
     cmdBuilder.AddSQLParameter("AvailableAllotmentAmount", fundingAmmount, DbType.Decimal)
     cmdBuilder.AddRawSQLText(", ")
-    cmdBuilder.AddRawSQLText(Schema.BillingFundedProgramAccountAssoc.Fields.LastUpdated.ToString & "=")
-    cmdBuilder.AddSQLParameter(Schema.BillingFundedProgramAccountAssoc.Fields.LastUpdated.ToString, Now, DbType.DateTime)
+    cmdBuilder.AddRawSQLText(Schema.BillingFundedProgramAccountAssoc.Fields.Funding_Updated_Date.ToString & "=")
+    cmdBuilder.AddSQLParameter(Schema.BillingFundedProgramAccountAssoc.Fields.Funding_Updated_Date.ToString, Now, DbType.DateTime)
     cmdBuilder.AddWhereClause()
     cmdBuilder.AddSQLExpression(fundedAssocTableSchema.Fn(Schema.BillingFundedProgramAccountAssoc.Fields.BillingAccountGUID), " = ", billingAccountGUID, DbType.Guid)
 
@@ -238,8 +238,8 @@ Public Class BillingAccountFunding
 
     'the select fields list
     Dim sFields As String = groupFields & "," & _
-                            "COUNT(*) AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.SummaryCount.ToString & "," & _
-                            "SUM(" & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Net_Payment) & ") AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.Net_Payment.ToString & "," & _
+                            "COUNT(*) AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.Transactions.ToString & "," & _
+                            "SUM(" & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Net_Payment) & ") AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.Total_Amount_Collected.ToString & "," & _
                             "SUM(" & schListView.Fn(Schema.View.BillingAccountFundingList.Fields.Interest) & ") AS " & Unique.CAIRS.Common.Schema.View.BillingAccountFundingListSummary.Fields.InterestPayment.ToString
 
     Dim sOrderByClause As String = String.Empty
@@ -275,9 +275,9 @@ Public Class BillingAccountFunding
 
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Received_Date))) = DataFormat.DateOnly
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Payment_Type))) = DataFormat.[Integer]
-    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.AmountPaid))) = DataFormat.DecimalData
+    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Amount_Submitted))) = DataFormat.DecimalData
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Net_Payment))) = DataFormat.DecimalData
-    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.TotalPayment))) = DataFormat.DecimalData
+    Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Amount_Submitted))) = DataFormat.DecimalData
     Display.Properties.ColumnDataFormat(atFunding.Columns(FundSchema.Fn(Schema.View.BillingAccountFundingList.Fields.Interest))) = DataFormat.DecimalData
 
   End Sub
@@ -291,12 +291,12 @@ Public Class BillingAccountFunding
     Dim dt As DataTable = ds.Tables(0)
     Dim row As DataRow = dt.NewRow
     With row
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.GUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.GUID))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BilledHistoryGUID))
-      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.TotalPayment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.TotalPayment))
+      .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Amount_Submitted)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Amount_Submitted))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Interest)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Interest))
       .Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.InterestCalcGUID)) = dr.Item(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.InterestCalcGUID))
@@ -439,9 +439,9 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" AND ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True) & " > 0 ")
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodStart, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodStart, False), billFromDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_From_Date, False), billFromDate, DbType.DateTime, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodEnd, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodEnd, False), billToDate, DbType.DateTime, True)
+    cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_To_Date, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.Bill_To_Date, False), billToDate, DbType.DateTime, True)
 
 
     Return cmdBuilder.BuildDbCommand
@@ -461,7 +461,7 @@ Public Class BillingAccountFunding
     Dim schBillingAccountFunding As New Schema.BillingAccountFunding
 
     cmdBuilder.AddRawSQLText("SELECT TOP 1 ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID, False))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.GUID, False))
     cmdBuilder.AddRawSQLText(" FROM ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" ORDER BY " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, False) & " DESC ")
@@ -489,9 +489,9 @@ Public Class BillingAccountFunding
     Dim schBillingAccountFundingType As New Schema.BillingAccountFundingType
     Dim schBilledHistory As New Schema.BilledHistory
 
-    cmdBuilder.AddRawSQLText("SELECT DISTINCT " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountFundingGUID, True))
+    cmdBuilder.AddRawSQLText("SELECT DISTINCT " & schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.GUID, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.[Description], True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.Payment_or_Funding_Type, True))
     cmdBuilder.AddCommaToSQLText()
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, True))
     cmdBuilder.AddCommaToSQLText()
@@ -501,20 +501,20 @@ Public Class BillingAccountFunding
     cmdBuilder.AddRawSQLText(" FROM " & schBillingAccountFunding.TableName)
     cmdBuilder.AddRawSQLText(" INNER JOIN ")
     cmdBuilder.AddRawSQLText(schBillingAccountFundingType.TableName & " ON ")
-    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID, True) & " = " & schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.BillingAccountFundingTypeGUID, True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Payment_Type_GUID, True) & " = " & schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.GUID, True))
     cmdBuilder.AddRawSQLText(" INNER JOIN ")
     cmdBuilder.AddRawSQLText(schBilledHistory.TableName & " ON ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True) & " = " & schBilledHistory.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, True))
     cmdBuilder.AddRawSQLText(" WHERE ")
     cmdBuilder.AddSQLExpression(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, True), " = ", schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.BillingAccountGUID, False), billingAccountGuid, DbType.Guid, True)
     cmdBuilder.AddRawSQLText(" AND ")
-    cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodYear, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.ServicePeriodYear, False), year, DbType.String, True)
+    cmdBuilder.AddSQLExpression(schBilledHistory.Fn(Schema.BilledHistory.Fields.Fiscal_Year, True), " = ", schBilledHistory.Fn(Schema.BilledHistory.Fields.Fiscal_Year, False), year, DbType.String, True)
     cmdBuilder.AddRawSQLText(" AND ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Net_Payment, True) & " > 0 ")
     cmdBuilder.AddRawSQLText(" ORDER BY ")
     cmdBuilder.AddRawSQLText(schBillingAccountFunding.Fn(Schema.BillingAccountFunding.Fields.Received_Date, True))
     cmdBuilder.AddCommaToSQLText()
-    cmdBuilder.AddRawSQLText(schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.[Description], True))
+    cmdBuilder.AddRawSQLText(schBillingAccountFundingType.Fn(Schema.BillingAccountFundingType.Fields.Payment_or_Funding_Type, True))
 
     Return cmdBuilder.BuildDbCommand
   End Function
@@ -561,7 +561,7 @@ Public Class BillingAccountFunding
     Dim subscriberGuidFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.PaidSubscriberGUID, False)
     builder.AddSQLExpression(subscriberGuidFN, "=", subscriberGuid, DbType.Guid)
     builder.AddRawSQLText(" AND ")
-    Dim fiscalYearFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.[Year], False)
+    Dim fiscalYearFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.Fiscal_Year, False)
     builder.AddSQLExpression(fiscalYearFN, "=", fiscalYear, DbType.String)
     builder.AddRawSQLText(" AND ")
     Dim amountPaidFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.AmountPaid, False)
@@ -596,7 +596,7 @@ Public Class BillingAccountFunding
     builder.AddRawSQLText(" WHERE ")
     builder.AddSQLExpression(schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.PaidAccountNumber, False), " = ", accountNumber, DbType.String)
     builder.AddRawSQLText(" AND ")
-    Dim fiscalYearFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.[Year], False)
+    Dim fiscalYearFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.Fiscal_Year, False)
     builder.AddSQLExpression(fiscalYearFN, "=", fiscalYear, DbType.String)
     builder.AddRawSQLText(" AND ")
     Dim amountPaidFN As String = schPaymentHistory.Fn(Schema.View.PortalPaymentHistory.Fields.AmountPaid, False)

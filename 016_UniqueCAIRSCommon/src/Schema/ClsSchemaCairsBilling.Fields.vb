@@ -45,6 +45,14 @@ Namespace Schema
             Fiscal_Year
             Note
             endDate
+            ' The funding-interest columns that 018 BillingAccountFunding copies on insert and sorts by.
+            ServicePeriodStart
+            Interest
+            InterestCalcGUID
+            OfferingGUID
+            FundingGUID
+            BracketSetupGUID
+            OfferingName
         End Enum
     End Class
 End Namespace

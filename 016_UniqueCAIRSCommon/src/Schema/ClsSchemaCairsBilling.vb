@@ -438,6 +438,13 @@ Namespace Schema
 
             m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Note.ToString, False, GetType(String), 0, DbFieldDefault.SYSTEM, Nothing, Nothing, DBField.SqlAggregateType.NONE, "Notes about the payment."))
             m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.endDate.ToString, False, GetType(DateTime), 0, , , , , "The date the funding stops applying."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.ServicePeriodStart.ToString, False, GetType(DateTime), 0, , , , , "The start of the service period the payment applies to."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.Interest.ToString, False, GetType(Decimal), 0, , , , , "The interest part of the payment."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.InterestCalcGUID.ToString, False, GetType(Guid), 0, , , , , "The interest calculation the interest was worked out by."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.OfferingGUID.ToString, False, GetType(Guid), 0, , , , , "The offering the payment funds."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.FundingGUID.ToString, False, GetType(Guid), 0, , , , , "The funding the payment comes from."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.BracketSetupGUID.ToString, False, GetType(Guid), 0, , , , , "The interest bracket setup applied."))
+            m_DbFields.Add(New DBField(TableName, BillingAccountFunding.Fields.OfferingName.ToString, False, GetType(String), 100, , , , , "The name of the offering the payment funds."))
             Return m_DbFields
         End Function
 

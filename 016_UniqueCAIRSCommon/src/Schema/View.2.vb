@@ -232,6 +232,8 @@ Partial Public Class View
             Transactions
             Total_Amount_Due
             Total_Amount_Collected
+            ' The summed interest (018 BillingAccountFunding's summary list).
+            InterestPayment
         End Enum
 
         Public Const ViewNameShared As String = "BillingAccountFundListSummary"
@@ -257,6 +259,8 @@ Partial Public Class View
             m_DbFields.Add(New DBField(String.Empty, Fields.Total_Amount_Due.ToString(), Fields.Total_Amount_Due.ToString(), GetType(System.Decimal)))
 
             m_DbFields.Add(New DBField(String.Empty, Fields.Total_Amount_Collected.ToString(), Fields.Total_Amount_Collected.ToString(), GetType(System.Decimal)))
+
+            m_DbFields.Add(New DBField(String.Empty, Fields.InterestPayment.ToString(), Fields.InterestPayment.ToString(), GetType(System.Decimal)))
 
             Return m_DbFields
         End Function

@@ -49,6 +49,8 @@ Namespace Schema
                 PayerClass
                 State
                 NumberOfPayments
+                ' The payment's interest (018 BillingAccountFunding's lists).
+                Interest
             End Enum
         End Class
     End Class
