@@ -69,7 +69,7 @@ Public Class VendorMediaImportTemplateColumns
 
     Private Sub GetDropdownBillableCostType(ByVal p_modelState As ModelState)
 
-        Dim eqsrvMain As New Common.Schema.EquipmentServiceMain
+        Dim eqsrvMain As New EquipmentServiceMain
         eqsrvMain.LoadBillableCostTypeTable(p_modelState)
 
 
@@ -102,8 +102,8 @@ Public Class VendorMediaImportTemplateColumns
         Else
 
             'find out which field manager we need
-            Dim fieldAdditionalFieldAssignList As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentGUID.ToString
-            Dim fieldAdditionalAvailableList As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString
+            Dim fieldAdditionalFieldAssignList As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID.ToString
+            Dim fieldAdditionalAvailableList As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString
 
             ' EquipmentGUID is checked first, so when both keys are present the equipment field
             ' lists are built. With neither key and no DataSet, the call throws.
@@ -138,22 +138,22 @@ Public Class VendorMediaImportTemplateColumns
         ' otherwise assume policy is equipment-pool.
         'show the items in this equipment or the equipment pool .. depending, don't take into account if in use or not.  that gets handled later
 
-        Dim strEquipGUID As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString
+        Dim strEquipGUID As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString
         ' The value stored under the BillableItemGUID key serves two purposes. It is the
         ' EquipmentServiceMain record GUID for the policy lookup, and it is the EquipmentGUID
         ' filter of the dropdown query.
         Dim equipGuid As Guid = CType(p_modelState.HashTable(strEquipGUID), Guid)
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
-        Dim policy As EquipmentServiceType.InventoryPolicy = GetInventoryPolicyForEquipment(helper, equipGuid)
+        Dim policy As Schema.EquipmentServiceType.InventoryPolicy = GetInventoryPolicyForEquipment(helper, equipGuid)
 
-        ' Only ManageEachItem uses the availability view. ManageItems and every other value share
-        ' the table-based query, which adds a Quantity column only for ManageItems.
+        ' Only ManageEachItem uses the availability view. Manage_Total_Quantity and every other value share
+        ' the table-based query, which adds a Quantity column only for Manage_Total_Quantity.
         Select Case policy
 
             Case Common.Schema.EquipmentServiceType.InventoryPolicy.ManageEachItem
                 GetDropdown_ForBillableItem_ManageEachItemPolicy(p_modelState, policy, equipGuid, helper)
 
-            Case Common.Schema.EquipmentServiceType.InventoryPolicy.ManageItems
+            Case Common.Schema.EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity
                 GetDropdown_ForBillableItem_OtherPolicy(p_modelState, policy, equipGuid, helper)
 
             Case Else
@@ -176,7 +176,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim policy As Object = ExecuteScalarByRecord(p_daohelper, equipType.TableName, equipType.Fn(Common.Schema.EquipmentServiceType.Fields.Inventory_Policy, False), equipTypeGuid, "GUID", False)
         ' If the lookup returns DBNull, CByte throws InvalidCastException. A value outside 0 to
         ' 255 throws OverflowException.
-        Return CType(CByte(policy), EquipmentServiceType.InventoryPolicy)
+        Return CType(CByte(policy), Schema.EquipmentServiceType.InventoryPolicy)
 
     End Function
 
@@ -193,7 +193,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim itemGuid As Guid = CType(p_modelState.HashTable(Common.Schema.EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID.ToString), Guid)
 
         'we need the billing type guid
-        Dim billTypeValue As Object = p_modelState.HashTable(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BillableTypeGUID.ToString)
+        Dim billTypeValue As Object = p_modelState.HashTable(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID.ToString)
         Dim billTypeGuid As Guid
         ' A DBNull billing type becomes Guid.Empty. The equality filter below then never matches
         ' rows whose BillableTypeGUID is NULL, because this branch adds no IS NULL alternative.
@@ -245,7 +245,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim cmdDropdowns As DAOHelper.DAOCommandBuilder
         Dim arrSecondAndThirdColumns() As String
 
-        If policy = Common.Schema.EquipmentServiceType.InventoryPolicy.ManageItems Then
+        If policy = Common.Schema.EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity Then
             arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Quantity, False)}
         Else
             arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False)}
@@ -254,7 +254,7 @@ Public Class VendorMediaImportTemplateColumns
         cmdDropdowns = DropDowns.BuildGenericDropdownSelectSql(helper, schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.GUID, False), arrSecondAndThirdColumns, schemaAvailItem.TableName, True)
 
         'get billing type guid
-        Dim billTypeValue As Object = p_modelState.HashTable(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.BillableTypeGUID.ToString)
+        Dim billTypeValue As Object = p_modelState.HashTable(Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID.ToString)
         Dim billTypeGuid As Guid
         If billTypeValue Is DBNull.Value Then
             billTypeGuid = Guid.Empty
@@ -317,11 +317,11 @@ Public Class VendorMediaImportTemplateColumns
         Dim dtDrop1 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False))
         Dim dtDrop2 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False))
 
-        Dim strEquipColumndata As String = dtIdentity.Columns(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString).Caption
+        Dim strEquipColumndata As String = dtIdentity.Columns(View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString).Caption
         ' DataColumn.Caption already returns ColumnName when no caption was set. This fallback
         ' only takes effect for a caption explicitly set to an empty string.
         If strEquipColumndata = String.Empty Then
-            strEquipColumndata = dtIdentity.Columns(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString).ColumnName
+            strEquipColumndata = dtIdentity.Columns(View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString).ColumnName
         End If
 
         ' dtDrop1 lists descriptions. Its description column becomes DataVALUE with the caption of
@@ -330,14 +330,14 @@ Public Class VendorMediaImportTemplateColumns
         dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = "DataVALUE"
         dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = strEquipColumndata
 
-        Dim strColumn2Data As String = Replace(View.EquipmentServiceMainDropdown.Fields.ServiceTypeName.ToString, "_", Space(1))
+        Dim strColumn2Data As String = Replace(View.EquipmentServiceMainDropdown.Fields.Equipment_Type.ToString, "_", Space(1))
 
         dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).Caption = strColumn2Data
         dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).ColumnName = "DataVALUE"
 
         dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).ColumnName = strColumn2Data
 
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtDrop1, View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID.ToString)
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtDrop1, View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString)
         FillMissingDataValueField(dtDrop2, "(none)")
 
     End Sub
@@ -504,7 +504,7 @@ Public Class VendorMediaImportTemplateColumns
 
     Private Function GetDropdown_ForEquipmentFields_BuildTable(ByVal p_modelState As ModelState, ByVal schBillCost As Common.Schema.EquipmentServiceMain, ByVal fnFirstField As String, ByVal fnSecondField As String, Optional ByVal OrderByClause As String = "") As DataTable
 
-        Dim strEquipGUID As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentGUID.ToString
+        Dim strEquipGUID As String = Schema.View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceTypeGUID.ToString
         Dim equipGuid As Guid = CType(p_modelState.HashTable(strEquipGUID), Guid)
 
         'select the distinct list of items per equip that have not yet been 'used'
@@ -530,9 +530,9 @@ Public Class VendorMediaImportTemplateColumns
         ' The table name depends on which field leads. The description-first list is named for
         ' BillableItemGUID and the ID-first list for BillableItemTypeGUID.
         If fnFirstField = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False) Then
-            whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemGUID)
+            whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID)
         Else
-            whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.BillableItemTypeGUID)
+            whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID)
         End If
 
         Dim dt As DataTable = daohelper.FillDataTable(cmdDrop.BuildDbCommand(True), DropDowns.DropDownTableName(whichChoiceFieldForExistingDropList), True, False)

@@ -170,6 +170,8 @@ Namespace Schema
             [Shared] = 3
             ''' <summary>No policy chosen yet (a new assigned item starts with it; the next free value).</summary>
             Empty = 4
+            ''' <summary>Each item tracked on its own, offered only while available (018 VendorMediaImportTemplateColumns' item dropdown; the next free value).</summary>
+            ManageEachItem = 5
         End Enum
 
         ''' <summary>
