@@ -54,9 +54,9 @@ Public Class VendorMediaImportTemplateColumns
 
     Private Sub SetBillableCostTypeNameCaption(ByVal p_modelState As ModelState)
         Dim sch As New Unique.CAIRS.Common.Schema.VendorMediaImportTemplateColumn
-        Dim fnDescription As String = sch.Fn(Schema.VendorMediaImportTemplateColumn.Fields.BillableDescription, False)
-        Dim fnID As String = sch.Fn(Schema.VendorMediaImportTemplateColumn.Fields.BillableID, False)
-        Dim fnVendPartNo As String = sch.Fn(Schema.VendorMediaImportTemplateColumn.Fields.VendorPartNumber, False)
+        Dim fnDescription As String = sch.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceTypeGUID, False)
+        Dim fnID As String = sch.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceMainGUID, False)
+        Dim fnVendPartNo As String = sch.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceItemGUID, False)
 
         ' Requires a DataSet under "DataSet" whose first table has the description, ID and vendor
         ' part number columns.
@@ -81,10 +81,10 @@ Public Class VendorMediaImportTemplateColumns
 
         'we don't want the auto-drop downs here.  we want custom ones we pick.  So we undo it
         Dim ds As DataSet = TryCast(p_modelState.HashTable("DataSet"), DataSet)
-        ' Runs after MyBase.DoList because the base call fills the DataSet. Marking BillableID and
-        ' VendorPartNumber as preloaded leaves their choices to GetDropdown below.
-        Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(ds.Tables(0).Columns(Schema.VendorMediaImportTemplateColumn.Fields.BillableID)) = True
-        Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(ds.Tables(0).Columns(Schema.VendorMediaImportTemplateColumn.Fields.VendorPartNumber)) = True
+        ' Runs after MyBase.DoList because the base call fills the DataSet. Marking EquipmentServiceMainGUID and
+        ' EquipmentServiceItemGUID as preloaded leaves their choices to GetDropdown below.
+        Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(ds.Tables(0).Columns(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceMainGUID.ToString)) = True
+        Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(ds.Tables(0).Columns(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceItemGUID.ToString)) = True
 
         SetBillableCostTypeNameCaption(p_modelState)
 
@@ -170,7 +170,7 @@ Public Class VendorMediaImportTemplateColumns
         ' There are two scalar lookups. The EquipmentServiceMain record with this GUID gives its
         ' EquipmentGUID, and the EquipmentServiceType record with that GUID gives its
         ' InventoryPolicy.
-        Dim equipTypeGuid As Guid = CType(ExecuteScalarByRecord(p_daohelper, billCost.TableName, billCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentGUID, False), billCostGuid, "GUID", False), Guid)
+        Dim equipTypeGuid As Guid = CType(ExecuteScalarByRecord(p_daohelper, billCost.TableName, billCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), billCostGuid, "GUID", False), Guid)
 
         Dim equipType As New Common.Schema.EquipmentServiceType
         Dim policy As Object = ExecuteScalarByRecord(p_daohelper, equipType.TableName, equipType.Fn(Common.Schema.EquipmentServiceType.Fields.Inventory_Policy, False), equipTypeGuid, "GUID", False)
@@ -184,7 +184,7 @@ Public Class VendorMediaImportTemplateColumns
 
         Dim schemaAvailItem As New View.EquipmentServiceItemAvailability
         Dim cmdDropdowns As DAOHelper.DAOCommandBuilder
-        Dim arrSecondAndThirdColumns() As String = {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID)}
+        Dim arrSecondAndThirdColumns() As String = {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID)}
         cmdDropdowns = DropDowns.BuildGenericDropdownSelectSql(helper, schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.GUID), arrSecondAndThirdColumns, schemaAvailItem.ViewName, True)
 
         'WherClause 1 --items in this equipment (active and not active), and the item has to be available
@@ -210,7 +210,7 @@ Public Class VendorMediaImportTemplateColumns
         ' the assigned BillableItemGUID key.
         Dim groupAllItemsinEquipAndAvail As New Search.Group(SearchOperator.[AND])
         Dim groupItemsADDIN As New Search.Group(SearchOperator.[AND])
-        groupItemsADDIN.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentGUID), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
+        groupItemsADDIN.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         groupItemsADDIN.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableTypeGUID), "=", billTypeGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
 
         groupAllItemsinEquipAndAvail.AddGroupToSearch(groupItemsADDIN)
@@ -246,9 +246,9 @@ Public Class VendorMediaImportTemplateColumns
         Dim arrSecondAndThirdColumns() As String
 
         If policy = Common.Schema.EquipmentServiceType.InventoryPolicy.Manage_Total_Quantity Then
-            arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Quantity, False)}
+            arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Total_Quantity_Available, False)}
         Else
-            arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False)}
+            arrSecondAndThirdColumns = New String() {schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.Cost, False), schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.ServiceTypeGUID, False)}
         End If
 
         cmdDropdowns = DropDowns.BuildGenericDropdownSelectSql(helper, schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.GUID, False), arrSecondAndThirdColumns, schemaAvailItem.TableName, True)
@@ -264,7 +264,7 @@ Public Class VendorMediaImportTemplateColumns
 
         'where clause pieces ... must be billing type and (equipguid in equipGuid or equipGuid 'null'   (actually we don't want to include items from equipment pool ... only those from this equipment)
         Dim mainGroup As New Search.Group(Search.SearchOperator.[AND])
-        mainGroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
+        mainGroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
 
         Dim subgroup As New Search.Group(Search.SearchOperator.[OR])
         subgroup.AddItemToSearch(New Item(schemaAvailItem.Fn(Schema.EquipmentServiceItem.Fields.BillableTypeGUID, False), "=", billTypeGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
@@ -314,8 +314,8 @@ Public Class VendorMediaImportTemplateColumns
         Dim eqsrvMain As New Common.Schema.EquipmentServiceMain
         Dim dtIdentity As DataTable = ds.Tables(0)
         Dim recordGuid As Guid = CType(p_modelState.HashTable("GUID"), Guid)
-        Dim dtDrop1 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False))
-        Dim dtDrop2 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False))
+        Dim dtDrop1 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False))
+        Dim dtDrop2 As DataTable = GetDropdown_ForDataset_BillableCostGUID_BuildTable(p_modelState, ds, eqsrvMain, eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False))
 
         Dim strEquipColumndata As String = dtIdentity.Columns(View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString).Caption
         ' DataColumn.Caption already returns ColumnName when no caption was set. This fallback
@@ -326,16 +326,16 @@ Public Class VendorMediaImportTemplateColumns
 
         ' dtDrop1 lists descriptions. Its description column becomes DataVALUE with the caption of
         ' the BillableItemGUID column, and its ID column is renamed to strColumn2Data.
-        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).Caption = strEquipColumndata
-        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = "DataVALUE"
-        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)).ColumnName = strEquipColumndata
+        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False)).Caption = strEquipColumndata
+        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False)).ColumnName = "DataVALUE"
+        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False)).ColumnName = strEquipColumndata
 
         Dim strColumn2Data As String = Replace(View.EquipmentServiceMainDropdown.Fields.Equipment_Type.ToString, "_", Space(1))
 
-        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).Caption = strColumn2Data
-        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).ColumnName = "DataVALUE"
+        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)).Caption = strColumn2Data
+        dtDrop2.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)).ColumnName = "DataVALUE"
 
-        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)).ColumnName = strColumn2Data
+        dtDrop1.Columns(eqsrvMain.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)).ColumnName = strColumn2Data
 
         GetDropdown_ForDataset_ApplyDropdown(ds, dtDrop1, View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID.ToString)
         FillMissingDataValueField(dtDrop2, "(none)")
@@ -355,7 +355,7 @@ Public Class VendorMediaImportTemplateColumns
         ' DataTableCollection returns Nothing for an unknown table name, and the check below then
         ' skips the filter.
         Dim datasourceTable As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(schMediaImportCol.TableName)
-        Dim columnSource As String = schMediaImportCol.Fn(Schema.VendorMediaImportTemplateColumn.Fields.BillableID, False)
+        Dim columnSource As String = schMediaImportCol.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceMainGUID, False)
         Dim guidReceived As Guid
         Dim daohelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdDrop As New DAOHelper.DAOCommandBuilder(daohelper)
@@ -366,10 +366,10 @@ Public Class VendorMediaImportTemplateColumns
         'since a name can live in one of two fields, whichever one we are not using to populate the choices we'll use if we need to populate the text
         'for a guid
         Dim otherSecondField As String
-        If whichField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False) Then
-            otherSecondField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)
+        If whichField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False) Then
+            otherSecondField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)
         Else
-            otherSecondField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)
+            otherSecondField = schDropCost.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False)
         End If
 
         cmdDrop.AddRawSQLText(whichField)
@@ -431,14 +431,14 @@ Public Class VendorMediaImportTemplateColumns
 
         Dim schMediaImportCol As New Schema.VendorMediaImportTemplateColumn
         Dim datasourceTable As DataTable = CType(p_modelState.HashTable("DataSet"), DataSet).Tables(schMediaImportCol.TableName)
-        Dim columnSource As String = schMediaImportCol.Fn(Schema.VendorMediaImportTemplateColumn.Fields.VendorPartNumber, False)
+        Dim columnSource As String = schMediaImportCol.Fn(Schema.VendorMediaImportTemplateColumn.Fields.EquipmentServiceItemGUID, False)
         Dim guidReceived As Guid
         Dim daohelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdDrop As New DAOHelper.DAOCommandBuilder(daohelper)
         cmdDrop.AddRawSQLText("SELECT DISTINCT ")
         cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.GUID, False))
         cmdDrop.AddCommaToSQLText()
-        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.BillableID, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False))
         cmdDrop.AddCommaToSQLText()
         cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Cost, False))
         cmdDrop.AddCommaToSQLText()
@@ -465,11 +465,11 @@ Public Class VendorMediaImportTemplateColumns
         End If
 
         cmdDrop.AddRawSQLText(" ORDER BY ")
-        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.BillableID, False))
+        cmdDrop.AddRawSQLText(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False))
 
         Dim dt As DataTable = daohelper.FillDataTable(cmdDrop.BuildDbCommand(True), schDropItem.TableName, True, False)
         dt.Columns(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.GUID, False)).ColumnName = "ValueKEY"
-        dt.Columns(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.BillableID, False)).ColumnName = "DataVALUE"
+        dt.Columns(schDropItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False)).ColumnName = "DataVALUE"
 
         Return dt
 
@@ -482,8 +482,8 @@ Public Class VendorMediaImportTemplateColumns
 
         Dim ds As New DataSet
         Dim schBillCost As New Common.Schema.EquipmentServiceMain
-        Dim fnFirstField As String = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False)
-        Dim fnSecondField As String = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableID, False)
+        Dim fnFirstField As String = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False)
+        Dim fnSecondField As String = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)
         ' ORDER BY is appended only after the WHERE clause has been added, because the builder
         ' emits raw text in call order. It names DataVALUE, so the generated select must expose a
         ' column of that name.
@@ -519,7 +519,7 @@ Public Class VendorMediaImportTemplateColumns
                                                                  schBillCost.TableName, True)
         Dim group As New Search.Group(Search.SearchOperator.[AND])
         ' The only condition is EquipmentGUID = equipGuid, read from the model state.
-        group.AddItemToSearch(New Item(schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
+        group.AddItemToSearch(New Item(schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), "=", equipGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
         cmdDrop.AddWhereClauseFromSearchGroup(group, True)
         If OrderByClause <> String.Empty Then
             cmdDrop.AddRawSQLText(OrderByClause)
@@ -529,7 +529,7 @@ Public Class VendorMediaImportTemplateColumns
         Dim whichChoiceFieldForExistingDropList As String
         ' The table name depends on which field leads. The description-first list is named for
         ' BillableItemGUID and the ID-first list for BillableItemTypeGUID.
-        If fnFirstField = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.BillableDescription, False) Then
+        If fnFirstField = schBillCost.Fn(Common.Schema.EquipmentServiceMain.Fields.Description, False) Then
             whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.EquipmentServiceMainGUID)
         Else
             whichChoiceFieldForExistingDropList = schViewEquipList.FnAdditional(View.EquipmentServiceItemAssignedList.AdditionalFields.PartNameGUID)

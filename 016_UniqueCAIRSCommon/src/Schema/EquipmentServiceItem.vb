@@ -52,6 +52,10 @@ Partial Public Class EquipmentServiceItem
     m_DbFields.Add(New DBField(TableName, Fields.Item_Information_2.ToString, False, GetType(String), 50, DbFieldDefault.Null, Nothing, Nothing, SqlAggregateType.None, "Additional information about this item or group of items.", False, Nothing, False, Nothing, Nothing))
     m_DbFields.Add(New DBField(TableName, Fields.Item_Information_3.ToString, False, GetType(String), 50, DbFieldDefault.Null, Nothing, Nothing, SqlAggregateType.None, "Additional information about this item or group of items.", False, Nothing, False, Nothing, Nothing))
     m_DbFields.Add(New DBField(TableName, Fields.Item_Information_4.ToString, False, GetType(String), 50, DbFieldDefault.Null, Nothing, Nothing, SqlAggregateType.None, "Additional information about this item or group of items.", False, Nothing, False, Nothing, Nothing))
+    ' The item's cost and service/billing type that 018 VendorMediaImportTemplateColumns' item dropdowns list and filter by.
+    m_DbFields.Add(New DBField(TableName, Fields.Cost.ToString, False, GetType(Decimal), 0, DbFieldDefault.Null, Nothing, Nothing, SqlAggregateType.None, "The cost of this item.", False, Nothing, False, Nothing, Nothing))
+    m_DbFields.Add(New DBField(TableName, Fields.ServiceTypeGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Null, Nothing, Nothing, SqlAggregateType.None, "The service type of this item.", False, Nothing, False, Nothing, Nothing))
+    m_DbFields.Add(New DBField(TableName, Fields.BillableTypeGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Null, Nothing, Nothing, SqlAggregateType.None, "The billing type of this item.", False, Nothing, False, Nothing, Nothing))
     Return m_DbFields
   End Function
 
