@@ -141,12 +141,6 @@ CREATE OR REPLACE FUNCTION datepart(text, timestamp) RETURNS integer LANGUAGE sq
     WHEN 'ss' THEN floor(extract(second FROM $2)) WHEN 's' THEN floor(extract(second FROM $2)) WHEN 'second' THEN floor(extract(second FROM $2))
     WHEN 'ms' THEN floor(extract(milliseconds FROM $2))::int % 1000 WHEN 'millisecond' THEN floor(extract(milliseconds FROM $2))::int % 1000
     ELSE date_part(lower($1), $2) END::integer $$;
--- DATENAME: the month's and weekday's names, any other part as its number's text.
-CREATE OR REPLACE FUNCTION datename(text, timestamp) RETURNS text LANGUAGE sql IMMUTABLE AS $$
-  SELECT CASE lower($1)
-    WHEN 'month' THEN to_char($2, 'FMMonth') WHEN 'mm' THEN to_char($2, 'FMMonth') WHEN 'm' THEN to_char($2, 'FMMonth')
-    WHEN 'weekday' THEN to_char($2, 'FMDay') WHEN 'dw' THEN to_char($2, 'FMDay')
-    ELSE datepart($1, $2)::text END $$;
 CREATE OR REPLACE FUNCTION datediff(text, timestamp, timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS $$
   SELECT CASE lower($1)
     WHEN 'year' THEN extract(year FROM $3) - extract(year FROM $2) WHEN 'yy' THEN extract(year FROM $3) - extract(year FROM $2) WHEN 'yyyy' THEN extract(year FROM $3) - extract(year FROM $2)
