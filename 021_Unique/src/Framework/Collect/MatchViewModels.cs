@@ -5,6 +5,7 @@ using System.ComponentModel;
 using System.Data;
 using System.Linq;
 using Unique.Bindable;
+using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
 using Unique.DTO.Table.MatchSource;
 using DTOMatchSource = Unique.DTO.Table.MatchSource.DTOBasic;
@@ -181,6 +182,180 @@ namespace Unique.Framework.Collect
             foreach (var dtoAssoc in CommonQuery<DTOCollectMatchAssoc>.List(matchSourceGuid, "MatchSourceGUID"))
                 source.CollectAssocList.Add(new CollectSourceAssocViewModel(source, dtoAssoc));
             source.AcceptChanges();
+            return source;
+        }
+
+        /// <summary>
+        /// A new match source (MatchSource.INSERT): a new GUID, no name yet, enabled, fixed position
+        /// data, text delimiter translation and the default existing record action; no patterns.
+        /// </summary>
+        public static MatchSourceViewModel Create()
+        {
+            var source = new MatchSourceViewModel { DTO = new DTOMatchSource { GUID = Guid.NewGuid() } };
+            source.AcceptChanges();
+            source.IsNew = true;
+            return source;
+        }
+
+        /// <summary>
+        /// Saves the match source with its patterns, lines, criteria, fields, advanced fields,
+        /// disjointed links and collect sources in one transaction: the record is inserted (new) or
+        /// updated, the children stored before are removed and the ones listed (not deleted) are
+        /// written again under their GUIDs. The saved values are then taken as the current ones.
+        /// </summary>
+        public void Save(Unique.Framework.Security.Model.UserPrivileges user)
+        {
+            Validate();
+            MatchSourceViewModel stored = IsNew ? null : Load(RecordGUID);
+
+            IDAOManager manager = DAOFactory.CreateGeneralDAOManager(null);
+            using (IConnectionManager cnx = manager.CreateConnectionManager(ConnectionInitializationBehavior.BeginTransaction))
+            {
+                var sourceWrapper = new Unique.DTO.Model.DTOStateWrapper<DTOMatchSource>(DTO, IsNew, false, true);
+                sourceWrapper.SaveWithHistory(user, cnx, false, IsNew);
+
+                if (stored != null)
+                    SaveChildren(stored, true, cnx);
+                SaveChildren(this, false, cnx);
+
+                cnx.CommitTransaction();
+            }
+            AcceptChanges();
+        }
+
+        /// <summary>
+        /// Deletes (deepest first) or inserts (parents first) the children of a source that are not
+        /// marked deleted.
+        /// </summary>
+        private static void SaveChildren(MatchSourceViewModel source, bool delete, IConnectionManager cnx)
+        {
+            var patterns = source.PatternList.Where(p => !p.IsDeleted).ToList();
+            var lines = patterns.SelectMany(p => p.LineList.Where(l => !l.IsDeleted)).ToList();
+            var indirect = patterns.SelectMany(p => p.IndirectFieldList.Where(f => !f.IsDeleted)).ToList();
+            var disjointed = source.DisjointedList.Where(d => !d.IsDeleted).Select(d => d.DTO).ToList();
+            var assocs = source.CollectAssocList.Select(c => c.DTO).ToList();
+            var lineCriteria = lines.SelectMany(l => l.CriteriaList.Where(c => !c.IsDeleted).Select(c => c.DTO)).ToList();
+            var fields = patterns.SelectMany(p => p.FieldList.Where(f => !f.IsDeleted).Select(f => f.DTO)).ToList();
+            var indirectCriteria = indirect.SelectMany(f => f.CriteriaList.Where(c => !c.IsDeleted).Select(c => c.DTO)).ToList();
+            if (delete)
+            {
+                SaveEach(assocs, true, cnx);
+                SaveEach(disjointed, true, cnx);
+                SaveEach(indirectCriteria, true, cnx);
+                SaveEach(indirect.Select(f => f.DTO), true, cnx);
+                SaveEach(fields, true, cnx);
+                SaveEach(lineCriteria, true, cnx);
+                SaveEach(lines.Select(l => l.DTO), true, cnx);
+                SaveEach(patterns.Select(p => p.DTO), true, cnx);
+            }
+            else
+            {
+                SaveEach(patterns.Select(p => p.DTO), false, cnx);
+                SaveEach(lines.Select(l => l.DTO), false, cnx);
+                SaveEach(lineCriteria, false, cnx);
+                SaveEach(fields, false, cnx);
+                SaveEach(indirect.Select(f => f.DTO), false, cnx);
+                SaveEach(indirectCriteria, false, cnx);
+                SaveEach(disjointed, false, cnx);
+                SaveEach(assocs, false, cnx);
+            }
+        }
+
+        private static void SaveEach<T>(IEnumerable<T> dtos, bool delete, IConnectionManager cnx) where T : class, Unique.CoreBase.DTO.IDTOBase, Unique.CoreBase.DTO.GUIDField, new()
+        {
+            foreach (T dto in dtos)
+                new Unique.DTO.Model.DTOStateWrapper<T>(dto, !delete, delete).SaveDTO(cnx);
+        }
+
+        /// <summary>
+        /// MatchSource.INSERT.ImportJSON: saves the match source of the file's JSON (under
+        /// MatchJSONHelper.JsonDataKey) as a new one, every record under a new GUID (the links
+        /// between them kept), and puts its GUID under "GUID" for the screen to open it.
+        /// </summary>
+        public static MatchSourceViewModel Import(Unique.Utilities.ModelState modelState, Unique.Framework.Security.Model.UserPrivileges user)
+        {
+            MatchSourceExport export = MatchJSONHelper.Parse(Unique.Utilities.StringManip.ObjectToString(modelState.HashTable[MatchJSONHelper.JsonDataKey]));
+            if (export?.Source == null)
+                throw new ApplicationException("The import holds no match source.");
+
+            var guids = new Dictionary<Guid, Guid>();
+            Func<Guid, Guid> map = old =>
+            {
+                if (old == Guid.Empty)
+                    return old;
+                if (!guids.TryGetValue(old, out Guid n))
+                    guids[old] = n = Guid.NewGuid();
+                return n;
+            };
+
+            var dto = export.Source.Copy();
+            dto.GUID = map(dto.GUID);
+            var source = new MatchSourceViewModel { DTO = dto };
+            foreach (var p in export.Patterns.Where(p => p?.Pattern != null))
+            {
+                var pDto = p.Pattern.Copy();
+                pDto.GUID = map(pDto.GUID);
+                pDto.MatchSourceGUID = dto.GUID;
+                var pattern = new MatchPatternViewModel(source, pDto);
+                foreach (var l in p.Lines.Where(l => l?.Line != null))
+                {
+                    var lDto = l.Line.Copy();
+                    lDto.GUID = map(lDto.GUID);
+                    lDto.MatchPatternGUID = pDto.GUID;
+                    var line = new MatchLineViewModel(pattern, lDto);
+                    foreach (var c in l.Criteria)
+                    {
+                        var cDto = c.Copy();
+                        cDto.GUID = Guid.NewGuid();
+                        cDto.MatchPatternLineGUID = lDto.GUID;
+                        line.CriteriaList.Add(new MatchCriteriaViewModel(line, cDto));
+                    }
+                    pattern.LineList.Add(line);
+                }
+                foreach (var f in p.Fields)
+                {
+                    var fDto = f.Copy();
+                    fDto.GUID = Guid.NewGuid();
+                    fDto.MatchPatternLineGUID = map(fDto.MatchPatternLineGUID);
+                    pattern.FieldList.Add(new MatchFieldViewModel(pattern, fDto));
+                }
+                foreach (var i in p.IndirectFields.Where(i => i?.Field != null))
+                {
+                    var iDto = i.Field.Copy();
+                    iDto.GUID = map(iDto.GUID);
+                    iDto.MatchPatternGUID = pDto.GUID;
+                    var indirect = new MatchIndirectFieldViewModel(pattern, iDto);
+                    foreach (var c in i.Criteria)
+                    {
+                        var cDto = c.Copy();
+                        cDto.GUID = Guid.NewGuid();
+                        cDto.MatchPatternIndirectFieldGUID = iDto.GUID;
+                        indirect.CriteriaList.Add(new MatchIndirectCriteriaViewModel(indirect, cDto));
+                    }
+                    pattern.IndirectFieldList.Add(indirect);
+                }
+                source.PatternList.Add(pattern);
+            }
+            foreach (var d in export.DisjointedRecords)
+            {
+                var dDto = d.Copy();
+                dDto.GUID = Guid.NewGuid();
+                dDto.MatchSourceGUID = dto.GUID;
+                dDto.ParentMatchPatternGUID = map(dDto.ParentMatchPatternGUID);
+                dDto.ChildMatchPatternGUID = map(dDto.ChildMatchPatternGUID);
+                source.DisjointedList.Add(new MatchDisjointedViewModel(source, dDto));
+            }
+            foreach (var a in export.CollectSources)
+            {
+                var aDto = a.Copy();
+                aDto.GUID = Guid.NewGuid();
+                aDto.MatchSourceGUID = dto.GUID;
+                source.CollectAssocList.Add(new CollectSourceAssocViewModel(source, aDto));
+            }
+
+            source.IsNew = true;
+            source.Save(user);
+            modelState.HashTable["GUID"] = source.RecordGUID;
             return source;
         }
 
