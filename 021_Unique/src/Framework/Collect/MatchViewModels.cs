@@ -200,8 +200,9 @@ namespace Unique.Framework.Collect
         /// <summary>
         /// Saves the match source with its patterns, lines, criteria, fields, advanced fields,
         /// disjointed links and collect sources in one transaction: the record is inserted (new) or
-        /// updated, the children stored before are removed and the ones listed (not deleted) are
-        /// written again under their GUIDs. The saved values are then taken as the current ones.
+        /// updated (its change logged against the stored record), the children stored before are
+        /// removed and the ones listed (not deleted) are written again under their GUIDs. The saved
+        /// values are then taken as the current ones.
         /// </summary>
         public void Save(Unique.Framework.Security.Model.UserPrivileges user)
         {
@@ -212,6 +213,8 @@ namespace Unique.Framework.Collect
             using (IConnectionManager cnx = manager.CreateConnectionManager(ConnectionInitializationBehavior.BeginTransaction))
             {
                 var sourceWrapper = new Unique.DTO.Model.DTOStateWrapper<DTOMatchSource>(DTO, IsNew, false, true);
+                if (stored != null)
+                    sourceWrapper.OriginalDTO = stored.DTO;
                 sourceWrapper.SaveWithHistory(user, cnx, false, IsNew);
 
                 if (stored != null)
