@@ -72,6 +72,12 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = citext, RIGHTARG = citext, FUNCTION = sys.tds_concat);
   END IF;
 END $$;
+-- a uniqueidentifier compared with a string: SQL Server converts the string
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_cast WHERE castsource = 'citext'::regtype AND casttarget = 'uuid'::regtype) THEN
+    CREATE CAST (citext AS uuid) WITH INOUT AS IMPLICIT;
+  END IF;
+END $$;
 -- datetime + and - a number: that many days (fractions too), as SQL Server converts the number to a datetime
 CREATE OR REPLACE FUNCTION sys.tds_date_add(timestamp, numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS $f$ SELECT $1 + $2 * INTERVAL '1 day' $f$;
 CREATE OR REPLACE FUNCTION sys.tds_date_sub(timestamp, numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS $f$ SELECT $1 - $2 * INTERVAL '1 day' $f$;

@@ -120,6 +120,8 @@ namespace SqlServerStandIn
                 case TdsType.BigVarBinary: case TdsType.BigBinary: t.MaxLen = r.ReadUInt16(); break;
                 case TdsType.BigVarChar: case TdsType.BigChar: case TdsType.NVarChar: case TdsType.NChar:
                     t.MaxLen = r.ReadUInt16(); t.Collation = r.ReadBytes(5); break;
+                case TdsType.Text: case TdsType.NText: t.MaxLen = r.ReadInt32(); t.Collation = r.ReadBytes(5); break;
+                case TdsType.Image: t.MaxLen = r.ReadInt32(); break;
                 default: throw new TdsException(8009, $"The incoming tabular data stream (TDS) has an unsupported data type 0x{t.Type:X2}.");
             }
             return t;
@@ -212,12 +214,13 @@ namespace SqlServerStandIn
             }
             byte[] bytes;
             if (Plp) bytes = ReadPlp(r);
+            else if (Type == TdsType.Text || Type == TdsType.NText || Type == TdsType.Image) { int n = r.ReadInt32(); bytes = n == -1 ? null : r.ReadBytes(n); }
             else { int n = r.ReadUInt16(); bytes = n == 0xFFFF ? null : r.ReadBytes(n); }
             if (bytes == null) return DBNull.Value;
             switch (Type)
             {
-                case TdsType.NVarChar: case TdsType.NChar: return Encoding.Unicode.GetString(bytes);
-                case TdsType.BigVarChar: case TdsType.BigChar: return Encoding.Latin1.GetString(bytes);
+                case TdsType.NVarChar: case TdsType.NChar: case TdsType.NText: return Encoding.Unicode.GetString(bytes);
+                case TdsType.BigVarChar: case TdsType.BigChar: case TdsType.Text: return Encoding.Latin1.GetString(bytes);
                 default: return bytes;
             }
         }

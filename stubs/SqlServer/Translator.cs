@@ -613,6 +613,30 @@ namespace SqlServerStandIn
             Replace(node, () => Emit(node.FirstTokenIndex, top.FirstTokenIndex - 1) + " " + Emit(top.LastTokenIndex + 1, node.LastTokenIndex) + " LIMIT " + Emit(top.Expression));
         }
 
+        // NULLs in a column of a UNION: SQL Server types the column from all branches, PostgreSQL settles two NULLs that meet
+        // before a typed branch as text; such a NULL takes the type of the first branch that gives the column a value
+        // (that branch's expression over its FROM, no row)
+        public override void Visit(BinaryQueryExpression node)
+        {
+            var leaves = new List<QuerySpecification>();
+            void Leaves(QueryExpression q)
+            {
+                if (q is BinaryQueryExpression b) { Leaves(b.FirstQueryExpression); Leaves(b.SecondQueryExpression); }
+                else if (q is QueryParenthesisExpression p) Leaves(p.QueryExpression);
+                else if (q is QuerySpecification qs) leaves.Add(qs);
+            }
+            Leaves(node);
+            for (int i = 0; leaves.All(l => i < l.SelectElements.Count); i++)
+            {
+                var exprs = leaves.Select(l => (l.SelectElements[i] as SelectScalarExpression)?.Expression).ToList();
+                var nulls = exprs.OfType<NullLiteral>().ToList();
+                int typed = exprs.FindIndex(e => e != null && !(e is NullLiteral));
+                if (nulls.Count < 2 || typed < 0) continue;
+                var from = leaves[typed].FromClause;
+                foreach (var n in nulls) Replace(n, () => "(SELECT " + Emit(exprs[typed]) + (from != null ? " " + Emit(from) : "") + " LIMIT 0)");
+            }
+        }
+
         public override void Visit(NamedTableReference node)
         {
             DropOptionList(node.TableHints);

@@ -1,0 +1,48 @@
+using System;
+using System.Data;
+using System.Data.SqlClient;
+using Xunit;
+
+namespace SqlServer.Tests
+{
+    /// <summary>What SQL Server takes and the stand-in once refused: ntext parameters, a uniqueidentifier compared with a
+    /// string, NULLs across UNION ALL.</summary>
+    public class StandInGapTests : IClassFixture<DatabaseFixture>
+    {
+        readonly DatabaseFixture _db;
+        public StandInGapTests(DatabaseFixture db) { _db = db; }
+
+        object Scalar(string sql, params SqlParameter[] pars)
+        {
+            using (var c = _db.Open())
+            {
+                var cmd = new SqlCommand(sql, c);
+                cmd.Parameters.AddRange(pars);
+                return cmd.ExecuteScalar();
+            }
+        }
+
+        [Fact]
+        public void NTextParameter()
+        {
+            Assert.Equal("Set 1", Scalar("SELECT @p", new SqlParameter("@p", SqlDbType.NText) { Value = "Set 1" }));
+        }
+
+        [Fact]
+        public void UniqueidentifierEqualsString()
+        {
+            _db.Execute("CREATE TABLE Appearance (Line_GUID uniqueidentifier NULL, Line_Ref nvarchar(50) NULL)");
+            _db.Execute("INSERT INTO Appearance VALUES ('00000000-0000-0000-0000-000000000001', '00000000-0000-0000-0000-000000000001')");
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM Appearance WHERE Line_Ref = Line_GUID"));
+        }
+
+        [Fact]
+        public void NullsBeforeANumberAcrossUnionAll()
+        {
+            _db.Execute("CREATE TABLE CallCost (Cost decimal(10, 2) NULL)");
+            _db.Execute("INSERT INTO CallCost VALUES (2.5)");
+            _db.Execute("CREATE VIEW CombinedCost AS SELECT NULL AS Cost UNION ALL SELECT NULL UNION ALL SELECT Cost FROM CallCost");
+            Assert.Equal(2.5m, Scalar("SELECT SUM(Cost) FROM CombinedCost"));
+        }
+    }
+}
