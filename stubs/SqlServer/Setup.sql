@@ -187,12 +187,17 @@ CREATE OR REPLACE VIEW sys.tds_columns AS
   SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(nt.name, c.table_name)::citext AS table_name,
          coalesce(nc.name, c.column_name)::citext AS column_name, c.ordinal_position::integer AS ordinal_position, c.column_default::citext AS column_default,
          c.is_nullable::citext AS is_nullable,
-         (CASE c.data_type WHEN 'citext' THEN 'nvarchar' WHEN 'USER-DEFINED' THEN 'nvarchar' WHEN 'integer' THEN 'int' WHEN 'boolean' THEN 'bit' WHEN 'uuid' THEN 'uniqueidentifier'
+         (CASE WHEN d.description IS NOT NULL THEN split_part(d.description, '(', 1) ELSE CASE c.data_type WHEN 'citext' THEN 'nvarchar' WHEN 'USER-DEFINED' THEN 'nvarchar' WHEN 'integer' THEN 'int' WHEN 'boolean' THEN 'bit' WHEN 'uuid' THEN 'uniqueidentifier'
            WHEN 'timestamp without time zone' THEN 'datetime' WHEN 'bytea' THEN 'varbinary' WHEN 'double precision' THEN 'float' WHEN 'numeric' THEN 'decimal'
-           WHEN 'character varying' THEN 'nvarchar' WHEN 'text' THEN 'nvarchar' ELSE c.data_type END)::citext AS data_type,
-         (CASE WHEN c.data_type IN ('citext', 'USER-DEFINED', 'text') THEN -1 ELSE c.character_maximum_length END)::integer AS character_maximum_length,
+           WHEN 'character varying' THEN 'nvarchar' WHEN 'text' THEN 'nvarchar' ELSE c.data_type END END)::citext AS data_type,
+         (CASE WHEN d.description LIKE '%(max)' THEN -1 WHEN d.description LIKE '%(%' THEN substring(d.description FROM '\((\d+)\)')::integer
+           WHEN d.description IS NOT NULL THEN NULL WHEN c.data_type IN ('citext', 'USER-DEFINED', 'text') THEN -1 ELSE c.character_maximum_length END)::integer AS character_maximum_length,
          c.numeric_precision::smallint AS numeric_precision, c.numeric_scale::integer AS numeric_scale
-  FROM information_schema.columns c LEFT JOIN sys.tds_names nt ON nt.lname = c.table_name LEFT JOIN sys.tds_names nc ON nc.lname = c.column_name WHERE c.table_schema = 'public';
+  FROM information_schema.columns c LEFT JOIN sys.tds_names nt ON nt.lname = c.table_name LEFT JOIN sys.tds_names nc ON nc.lname = c.column_name
+    -- the type the column was declared with (a comment the stand-in writes on CREATE TABLE, ADD and ALTER COLUMN)
+    LEFT JOIN pg_class k ON k.relname = c.table_name AND k.relnamespace = 'public'::regnamespace
+    LEFT JOIN pg_description d ON d.objoid = k.oid AND d.classoid = 'pg_class'::regclass AND d.objsubid = c.ordinal_position
+  WHERE c.table_schema = 'public';
 -- (read straight from pg_constraint: PostgreSQL's information_schema views are too slow for the creator's many lookups)
 DROP VIEW IF EXISTS sys.tds_referential_constraints, sys.tds_key_column_usage, sys.tds_table_constraints;
 CREATE OR REPLACE VIEW sys.tds_table_constraints AS

@@ -328,14 +328,26 @@ namespace SqlServerStandIn
             }
             IEnumerable<ConstraintDefinition> All(TableDefinition d) =>
                 d.TableConstraints.Concat(d.ColumnDefinitions.SelectMany(c => c.Constraints));
+            // the type a column was declared with, as SQL Server's catalog reports it (Setup.sql: INFORMATION_SCHEMA.COLUMNS)
+            void Declared(SchemaObjectName table, Identifier column, DataTypeReference type)
+            {
+                if (!(type is SqlDataTypeReference t) || table.BaseIdentifier.Value.StartsWith("#")) return;
+                places.Add("COMMENT ON COLUMN " + Ident(PgName(table.BaseIdentifier.Value)) + "." + Ident(PgName(column.Value)) + " IS "
+                    + Lit(t.SqlDataTypeOption.ToString().ToLowerInvariant() + (t.Parameters.Count == 1 && Lengths.Contains(t.SqlDataTypeOption) ? "(" + t.Parameters[0].Value.ToLowerInvariant() + ")" : "")));
+            }
             switch (st)
             {
                 case CreateTableStatement ct when ct.Definition != null:
                     Place(ct.SchemaObjectName.BaseIdentifier.Value, ct.OnFileGroupOrPartitionScheme, true);
                     Keys(All(ct.Definition));
+                    foreach (var c in ct.Definition.ColumnDefinitions) Declared(ct.SchemaObjectName, c.ColumnIdentifier, c.DataType);
                     break;
                 case AlterTableAddTableElementStatement a:
                     Keys(All(a.Definition));
+                    foreach (var c in a.Definition.ColumnDefinitions) Declared(a.SchemaObjectName, c.ColumnIdentifier, c.DataType);
+                    break;
+                case AlterTableAlterColumnStatement ac:
+                    Declared(ac.SchemaObjectName, ac.ColumnIdentifier, ac.DataType);
                     break;
                 case CreateIndexStatement ci:
                     Place(ci.Name.Value, ci.OnFileGroupOrPartitionScheme, false);
@@ -346,6 +358,9 @@ namespace SqlServerStandIn
             foreach (var p in places) block.Steps.Add(new SqlStep { Sql = p, Silent = true });
             return block;
         }
+
+        static readonly HashSet<SqlDataTypeOption> Lengths = new HashSet<SqlDataTypeOption>
+            { SqlDataTypeOption.Char, SqlDataTypeOption.VarChar, SqlDataTypeOption.NChar, SqlDataTypeOption.NVarChar, SqlDataTypeOption.Binary, SqlDataTypeOption.VarBinary };
 
         /// <summary>A name as PostgreSQL keeps it: lower case, cut to 63 bytes (SQL Server takes 128 characters).</summary>
         public static string PgName(string name)

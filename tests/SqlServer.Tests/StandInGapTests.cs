@@ -6,7 +6,7 @@ using Xunit;
 namespace SqlServer.Tests
 {
     /// <summary>What SQL Server takes and the stand-in once refused: ntext parameters, a uniqueidentifier compared with a
-    /// string, NULLs across UNION ALL.</summary>
+    /// string, NULLs across UNION ALL, the declared types of columns in the catalog.</summary>
     public class StandInGapTests : IClassFixture<DatabaseFixture>
     {
         readonly DatabaseFixture _db;
@@ -43,6 +43,18 @@ namespace SqlServer.Tests
             _db.Execute("INSERT INTO CallCost VALUES (2.5)");
             _db.Execute("CREATE VIEW CombinedCost AS SELECT NULL AS Cost UNION ALL SELECT NULL UNION ALL SELECT Cost FROM CallCost");
             Assert.Equal(2.5m, Scalar("SELECT SUM(Cost) FROM CombinedCost"));
+        }
+
+        [Fact]
+        public void ColumnsReportTheirDeclaredTypes()
+        {
+            _db.Execute("CREATE TABLE Rate (Code nvarchar(50) NULL, Band tinyint NULL, Amount money NULL, Stamp varbinary(100) NULL)");
+            _db.Execute("ALTER TABLE Rate ALTER COLUMN Code nvarchar(80) NULL");
+            var seen = new System.Collections.Generic.List<string>();
+            using (var c = _db.Open())
+            using (var r = new SqlCommand("SELECT COLUMN_NAME, DATA_TYPE, CHARACTER_MAXIMUM_LENGTH FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'Rate' ORDER BY ORDINAL_POSITION", c).ExecuteReader())
+                while (r.Read()) seen.Add(r.GetString(0) + " " + r.GetString(1) + (r.IsDBNull(2) ? "" : "(" + r.GetValue(2) + ")"));
+            Assert.Equal(new[] { "Code nvarchar(80)", "Band tinyint", "Amount money", "Stamp varbinary(100)" }, seen);
         }
     }
 }
