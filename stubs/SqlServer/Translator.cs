@@ -328,14 +328,26 @@ namespace SqlServerStandIn
             }
             IEnumerable<ConstraintDefinition> All(TableDefinition d) =>
                 d.TableConstraints.Concat(d.ColumnDefinitions.SelectMany(c => c.Constraints));
+            // the type a column was declared with, as SQL Server's catalog reports it (Setup.sql: INFORMATION_SCHEMA.COLUMNS)
+            void Declared(SchemaObjectName table, Identifier column, DataTypeReference type)
+            {
+                if (!(type is SqlDataTypeReference t) || table.BaseIdentifier.Value.StartsWith("#")) return;
+                places.Add("COMMENT ON COLUMN " + Ident(PgName(table.BaseIdentifier.Value)) + "." + Ident(PgName(column.Value)) + " IS "
+                    + Lit(t.SqlDataTypeOption.ToString().ToLowerInvariant() + (t.Parameters.Count == 1 && Lengths.Contains(t.SqlDataTypeOption) ? "(" + t.Parameters[0].Value.ToLowerInvariant() + ")" : "")));
+            }
             switch (st)
             {
                 case CreateTableStatement ct when ct.Definition != null:
                     Place(ct.SchemaObjectName.BaseIdentifier.Value, ct.OnFileGroupOrPartitionScheme, true);
                     Keys(All(ct.Definition));
+                    foreach (var c in ct.Definition.ColumnDefinitions) Declared(ct.SchemaObjectName, c.ColumnIdentifier, c.DataType);
                     break;
                 case AlterTableAddTableElementStatement a:
                     Keys(All(a.Definition));
+                    foreach (var c in a.Definition.ColumnDefinitions) Declared(a.SchemaObjectName, c.ColumnIdentifier, c.DataType);
+                    break;
+                case AlterTableAlterColumnStatement ac:
+                    Declared(ac.SchemaObjectName, ac.ColumnIdentifier, ac.DataType);
                     break;
                 case CreateIndexStatement ci:
                     Place(ci.Name.Value, ci.OnFileGroupOrPartitionScheme, false);
@@ -346,6 +358,9 @@ namespace SqlServerStandIn
             foreach (var p in places) block.Steps.Add(new SqlStep { Sql = p, Silent = true });
             return block;
         }
+
+        static readonly HashSet<SqlDataTypeOption> Lengths = new HashSet<SqlDataTypeOption>
+            { SqlDataTypeOption.Char, SqlDataTypeOption.VarChar, SqlDataTypeOption.NChar, SqlDataTypeOption.NVarChar, SqlDataTypeOption.Binary, SqlDataTypeOption.VarBinary };
 
         /// <summary>A name as PostgreSQL keeps it: lower case, cut to 63 bytes (SQL Server takes 128 characters).</summary>
         public static string PgName(string name)
@@ -611,6 +626,30 @@ namespace SqlServerStandIn
                 return;
             }
             Replace(node, () => Emit(node.FirstTokenIndex, top.FirstTokenIndex - 1) + " " + Emit(top.LastTokenIndex + 1, node.LastTokenIndex) + " LIMIT " + Emit(top.Expression));
+        }
+
+        // NULLs in a column of a UNION: SQL Server types the column from all branches, PostgreSQL settles two NULLs that meet
+        // before a typed branch as text; such a NULL takes the type of the first branch that gives the column a value
+        // (that branch's expression over its FROM, no row)
+        public override void Visit(BinaryQueryExpression node)
+        {
+            var leaves = new List<QuerySpecification>();
+            void Leaves(QueryExpression q)
+            {
+                if (q is BinaryQueryExpression b) { Leaves(b.FirstQueryExpression); Leaves(b.SecondQueryExpression); }
+                else if (q is QueryParenthesisExpression p) Leaves(p.QueryExpression);
+                else if (q is QuerySpecification qs) leaves.Add(qs);
+            }
+            Leaves(node);
+            for (int i = 0; leaves.All(l => i < l.SelectElements.Count); i++)
+            {
+                var exprs = leaves.Select(l => (l.SelectElements[i] as SelectScalarExpression)?.Expression).ToList();
+                var nulls = exprs.OfType<NullLiteral>().ToList();
+                int typed = exprs.FindIndex(e => e != null && !(e is NullLiteral));
+                if (nulls.Count < 2 || typed < 0) continue;
+                var from = leaves[typed].FromClause;
+                foreach (var n in nulls) Replace(n, () => "(SELECT " + Emit(exprs[typed]) + (from != null ? " " + Emit(from) : "") + " LIMIT 0)");
+            }
         }
 
         public override void Visit(NamedTableReference node)
