@@ -10,9 +10,9 @@ Namespace Schema
 			End Function
 
 			''' <summary>
-			''' Every column carries an aggregate because the query is grouped. Bill_To_Date takes
-			''' MAX, so it is the latest bill-to date over all joined history rows, and the other
-			''' columns take MIN.
+			''' The query is grouped per account row (its GUID, and the item name it is ordered by).
+			''' Bill_To_Date takes MAX, so it is the latest bill-to date over the joined history
+			''' rows, and the other columns take MIN.
 			''' </summary>
 			Private Function GetFields() As DBFieldCollection
 				Dim cBilledAssignment As New BilledAssignment
@@ -20,9 +20,9 @@ Namespace Schema
 				Dim cBilledHistory As New BilledHistory
 				Dim mFields As New DBFieldCollection()
 				With mFields
-					.Add(New DBField(cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.MIN))
+					.Add(New DBField(cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.GroupBy))
 					.Add(New DBField(cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.BilledAssignmentGUID), Fields.BilledAssignmentGUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.MIN))
-					.Add(New DBField(cBilledAssignment.TableName, cBilledAssignment.Fn(cBilledAssignment.Fields.Item_Number_or_Name), Fields.Item_Number_or_Name.ToString, GetType(String), Nothing, DBField.SqlAggregateType.MIN))
+					.Add(New DBField(cBilledAssignment.TableName, cBilledAssignment.Fn(cBilledAssignment.Fields.Item_Number_or_Name), Fields.Item_Number_or_Name.ToString, GetType(String), Nothing, DBField.SqlAggregateType.GroupBy))
 					.Add(New DBField(cBilledAssignment.TableName, cBilledAssignment.Fn(cBilledAssignment.Fields.Item_Type), Fields.Item_Type.ToString, GetType(Byte), Nothing, DBField.SqlAggregateType.MIN, BilledAssignment.ItemTypeDropDown))
 					.Add(New DBField(cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.ChargeType), Fields.ChargeType.ToString, GetType(Byte), Nothing, DBField.SqlAggregateType.MIN, BilledAssignmentAccounts.ChargeTypeDropDown))
 					.Add(New DBField(cBilledAssignmentAccounts.TableName, cBilledAssignmentAccounts.Fn(cBilledAssignmentAccounts.Fields.SiteGUID), Fields.SiteGUID.ToString, GetType(System.Guid), Site.GUIDRelationship, DBField.SqlAggregateType.MIN))

@@ -16,8 +16,8 @@ Namespace Schema
             End Function
 
             ''' <summary>
-            ''' Every column carries a Min aggregate to pair with the GROUP BY that the query builds
-            ''' from this same list. A new column needs the same treatment.
+            ''' Rows are grouped per organization and account (and the Inactive bit, which the WHERE
+            ''' fixes); every other column carries a Min aggregate. A new column needs one or the other.
             ''' </summary>
             Private Function GetFields() As DBFieldCollection
                 Dim OrgData As New OrgData
@@ -26,7 +26,7 @@ Namespace Schema
                 ' Must run before any field is read from the account list below.
                 Utility.UpdateDbFieldsToReferenceCurrentTable(New IClsDataDefinition() {AccountConsolidatedList})
                 Dim ListOfFields As New DBFieldCollection
-                ListOfFields.Add(OrgData(OrgData.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.Min)
+                ListOfFields.Add(OrgData(OrgData.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.GroupBy)
                 ListOfFields.Add(OrgData(OrgData.Fields.Organization_Name), Fields.Organization_Name.ToString, DBField.SqlAggregateType.Min)
                 ListOfFields.Add(OrgData(OrgData.Fields.Organization_Path), Fields.Organization_Path.ToString, DBField.SqlAggregateType.Min)
                 ListOfFields.Add(AccountConsolidatedList.ViewFieldItem(View.BaseAccountConsolidation.Fields.Account_Number), Fields.Account_Number.ToString, DBField.SqlAggregateType.Min)
@@ -34,14 +34,14 @@ Namespace Schema
                 ListOfFields.Add(TCOMain(TCOMain.Fields.Telephone_Control_Officer_Group), Fields.TCO.ToString, DBField.SqlAggregateType.Min)
                 ListOfFields.Add(OrgData(OrgData.Fields.Code), Fields.Organization_Code.ToString, DBField.SqlAggregateType.Min)
                 ListOfFields.Add(OrgData(OrgData.Fields.Abbreviation), Fields.Organization_Abbreviation.ToString, DBField.SqlAggregateType.Min)
-                ListOfFields.Add(AccountConsolidatedList.ViewFieldItem(View.BaseAccountConsolidation.Fields.GUID), Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.Min)
-                ListOfFields.Add(OrgData(OrgData.Fields.Inactive), Fields.Inactive.ToString, DBField.SqlAggregateType.Min)
+                ListOfFields.Add(AccountConsolidatedList.ViewFieldItem(View.BaseAccountConsolidation.Fields.GUID), Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.GroupBy)
+                ListOfFields.Add(OrgData(OrgData.Fields.Inactive), Fields.Inactive.ToString, DBField.SqlAggregateType.GroupBy)
                 Return ListOfFields
             End Function
             ''' <summary>
             ''' Active organizations with their telephone control officer group and accounts. Rows
-            ''' are grouped by the clause built from ViewFields, and each column is reduced with
-            ''' Min.
+            ''' are grouped by the clause built from ViewFields, and each other column is reduced
+            ''' with Min.
             ''' </summary>
             Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get

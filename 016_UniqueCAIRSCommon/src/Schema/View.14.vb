@@ -458,10 +458,10 @@ WHERE {15} = {16}
 				Dim schema As New ViewSchema
 				Dim dbf As New DBFieldCollection
 
-				' The work-order columns are wrapped in MIN so they can sit beside the SUM in a
-				' grouped query. Rows joined from the same work order carry the same values, so
-				' MIN returns them unchanged.
-				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.Min)
+				' The query is grouped per work order (its GUID and the IsTroubleTicket bit, which
+				' MIN cannot take). The other work-order columns are wrapped in MIN; rows joined
+				' from the same work order carry the same values, so MIN returns them unchanged.
+				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.GUID), Fields.GUID.ToString, DBField.SqlAggregateType.GroupBy)
 				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.Order_Number), Fields.Order_Number.ToString, DBField.SqlAggregateType.Min)
 
 				' This computed column has no source table. It is summed, so each work order's
@@ -501,7 +501,7 @@ WHERE {15} = {16}
 				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.Order_Trouble_Misc_28), Fields.Order_Trouble_Misc_28.ToString, DBField.SqlAggregateType.Min)
 				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.Order_Trouble_Misc_29), Fields.Order_Trouble_Misc_29.ToString, DBField.SqlAggregateType.Min)
 				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.Order_Trouble_Misc_30), Fields.Order_Trouble_Misc_30.ToString, DBField.SqlAggregateType.Min)
-				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.IsTroubleTicket), Fields.IsTroubleTicket.ToString, DBField.SqlAggregateType.Min)
+				dbf.Add(schema.WorkOrder(WorkOrderMain.Fields.IsTroubleTicket), Fields.IsTroubleTicket.ToString, DBField.SqlAggregateType.GroupBy)
 
 				' Current_Status is built by hand so its DropdownManager can be set before it is
 				' added. The stored byte is then shown through the same dropdown the work-order

@@ -286,9 +286,9 @@ Namespace Schema
                 Dim query As New QuerySchema
                 Dim returnVal As New DBFieldCollection()
 
-                ' Every column except the two pending account charges is taken with Min. The
-                ' charges are the only values summed across a group.
-                returnVal.Add(query.BillingPeriodFV50(Fields.BillingRunGUID), Fields.BillingRunGUID.ToString, DBField.SqlAggregateType.Min)
+                ' Rows are grouped per billing run and funded program. Every other column except
+                ' the two pending account charges is taken with Min; the charges are summed.
+                returnVal.Add(query.BillingPeriodFV50(Fields.BillingRunGUID), Fields.BillingRunGUID.ToString, DBField.SqlAggregateType.GroupBy)
                 returnVal.Add(query.BillingPeriodFV50(Fields.Account_Number), Fields.Account_Number.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFV50(Fields.Pending_Account_Charges), Fields.Pending_Account_Charges.ToString, DBField.SqlAggregateType.Sum)
                 returnVal.Add(query.BillingPeriodFV50(Fields.Pending_Account_Foreign_Currency_Charges), Fields.Pending_Account_Foreign_Currency_Charges.ToString, DBField.SqlAggregateType.Sum)
@@ -302,7 +302,7 @@ Namespace Schema
                 ' repeating the same program value still give it once.
                 returnVal.Add(query.BillingPeriodFV50(Fields.Pending_Funded_Program_Charges), Fields.Pending_Funded_Program_Charges.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFV50(Fields.Remaining_Balance), Fields.Remaining_Balance.ToString, DBField.SqlAggregateType.Min)
-                returnVal.Add(query.BillingPeriodFV50(Fields.FundedProgramGUID), Fields.FundedProgramGUID.ToString, DBField.SqlAggregateType.Min)
+                returnVal.Add(query.BillingPeriodFV50(Fields.FundedProgramGUID), Fields.FundedProgramGUID.ToString, DBField.SqlAggregateType.GroupBy)
                 returnVal.Add(query.BillingPeriodFV50(Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFV50(Fields.Exchange_Rate_Type), Fields.Exchange_Rate_Type.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFV50(Fields.Billing_Currency), Fields.Billing_Currency.ToString, DBField.SqlAggregateType.Min)
@@ -337,13 +337,13 @@ Namespace Schema
                     sql.Append(",")
                     sql.Append(String.Format(" CONVERT(NUMERIC(30,2),SUM({0})) AS {1}", Fields.Pending_Account_Foreign_Currency_Charges, Fields.Pending_Account_Foreign_Currency_Charges.ToString))
                     sql.Append(",")
-                    ' These three columns are converted without SUM, unlike the two charge totals
-                    ' above them.
-                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),{0}) AS {1}", Fields.Available_Allotment, Fields.Available_Allotment.ToString))
+                    ' These three funded-program values are taken with MIN, not SUM, unlike the two
+                    ' charge totals above them.
+                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),MIN({0})) AS {1}", Fields.Available_Allotment, Fields.Available_Allotment.ToString))
                     sql.Append(",")
-                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),{0}) AS {1}", Fields.Pending_Funded_Program_Charges, Fields.Pending_Funded_Program_Charges.ToString))
+                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),MIN({0})) AS {1}", Fields.Pending_Funded_Program_Charges, Fields.Pending_Funded_Program_Charges.ToString))
                     sql.Append(",")
-                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),{0}) AS {1}", Fields.Remaining_Balance, Fields.Remaining_Balance.ToString))
+                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),MIN({0})) AS {1}", Fields.Remaining_Balance, Fields.Remaining_Balance.ToString))
                     ' The two spaces after FROM are harmless. The table name comes straight from
                     ' the query schema.
                     sql.Append(" FROM  " & query.BillingPeriodFV50.TableName)
@@ -411,7 +411,7 @@ Namespace Schema
                 Dim returnVal As New DBFieldCollection()
 
                 ' FB60 matches the FV50 field list except for the added Vendor_Name column.
-                returnVal.Add(query.BillingPeriodFB60(Fields.BillingRunGUID), Fields.BillingRunGUID.ToString, DBField.SqlAggregateType.Min)
+                returnVal.Add(query.BillingPeriodFB60(Fields.BillingRunGUID), Fields.BillingRunGUID.ToString, DBField.SqlAggregateType.GroupBy)
                 ' Vendor_Name is taken with Min, giving one name per output row.
                 returnVal.Add(query.BillingPeriodFB60(Fields.Vendor_Name), Fields.Vendor_Name.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFB60(Fields.Account_Number), Fields.Account_Number.ToString, DBField.SqlAggregateType.Min)
@@ -425,7 +425,7 @@ Namespace Schema
                 returnVal.Add(query.BillingPeriodFB60(Fields.Available_Allotment), Fields.Available_Allotment.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFB60(Fields.Pending_Funded_Program_Charges), Fields.Pending_Funded_Program_Charges.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFB60(Fields.Remaining_Balance), Fields.Remaining_Balance.ToString, DBField.SqlAggregateType.Min)
-                returnVal.Add(query.BillingPeriodFB60(Fields.FundedProgramGUID), Fields.FundedProgramGUID.ToString, DBField.SqlAggregateType.Min)
+                returnVal.Add(query.BillingPeriodFB60(Fields.FundedProgramGUID), Fields.FundedProgramGUID.ToString, DBField.SqlAggregateType.GroupBy)
                 returnVal.Add(query.BillingPeriodFB60(Fields.BillingAccountGUID), Fields.BillingAccountGUID.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFB60(Fields.Exchange_Rate_Type), Fields.Exchange_Rate_Type.ToString, DBField.SqlAggregateType.Min)
                 returnVal.Add(query.BillingPeriodFB60(Fields.Billing_Currency), Fields.Billing_Currency.ToString, DBField.SqlAggregateType.Min)
@@ -456,11 +456,11 @@ Namespace Schema
                     sql.Append(",")
                     sql.Append(String.Format(" CONVERT(NUMERIC(30,2),SUM({0})) AS {1}", Fields.Pending_Account_Foreign_Currency_Charges, Fields.Pending_Account_Foreign_Currency_Charges.ToString))
                     sql.Append(",")
-                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),{0}) AS {1}", Fields.Available_Allotment, Fields.Available_Allotment.ToString))
+                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),MIN({0})) AS {1}", Fields.Available_Allotment, Fields.Available_Allotment.ToString))
                     sql.Append(",")
-                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),{0}) AS {1}", Fields.Pending_Funded_Program_Charges, Fields.Pending_Funded_Program_Charges.ToString))
+                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),MIN({0})) AS {1}", Fields.Pending_Funded_Program_Charges, Fields.Pending_Funded_Program_Charges.ToString))
                     sql.Append(",")
-                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),{0}) AS {1}", Fields.Remaining_Balance, Fields.Remaining_Balance.ToString))
+                    sql.Append(String.Format(" CONVERT(NUMERIC(30,2),MIN({0})) AS {1}", Fields.Remaining_Balance, Fields.Remaining_Balance.ToString))
                     sql.Append(" FROM  " & query.BillingPeriodFB60.TableName)
                     sql.Append(CreateGroupByClause(Me.ViewFields, databaseType))
                     ' Same filter as the FV50 view. Groups whose rounded pending account total is

@@ -857,14 +857,14 @@ Namespace Schema
                 m_DbFields.Add(New DBField(String.Empty, String.Empty, View.PackageOrderSelectionList.Fields.Quantity_To_Create.ToString, GetType(System.Byte), _
                                            Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 
-                ' The query is grouped, so every column other than the two totals is wrapped in
-                ' MAX. Package columns hold the same value on every row of a package, so MAX
-                ' returns that package's own value.
-                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.GUID), View.PackageOrderSelectionList.Fields.GUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                ' The query is grouped per package (its GUID, the bit columns MAX cannot take and
+                ' the sort order). The other package columns hold the same value on every row of a
+                ' package, so MAX returns that package's own value.
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.GUID), View.PackageOrderSelectionList.Fields.GUID.ToString, Unique.Utilities.DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
                 m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Package_Name), View.PackageOrderSelectionList.Fields.Package_Name.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Description), View.PackageOrderSelectionList.Fields.Description.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Site), View.PackageOrderSelectionList.Fields.Limit_By_Site.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Organization), View.PackageOrderSelectionList.Fields.Limit_By_Organization.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Site), View.PackageOrderSelectionList.Fields.Limit_By_Site.ToString, Unique.Utilities.DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Organization), View.PackageOrderSelectionList.Fields.Limit_By_Organization.ToString, Unique.Utilities.DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
                 m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Limit_By_Subscriber_Type), View.PackageOrderSelectionList.Fields.Limit_By_Subscriber_Type.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Package_Type), View.PackageOrderSelectionList.Fields.Package_Type.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Package_Action), View.PackageOrderSelectionList.Fields.Package_Action.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
@@ -876,11 +876,11 @@ Namespace Schema
                 m_DbFields.Add(schEqpMain.DBFieldItem(EquipmentServiceMain.Fields.Recurring_Cost), View.PackageOrderSelectionList.Fields.Total_Recurring_Cost.ToString, Unique.Utilities.DBField.SqlAggregateType.Sum, Nothing, Nothing)
                 m_DbFields.Add(schPSA.DBFieldItem(ConfigurationPackageSiteAssoc.Fields.SiteGUID), View.PackageOrderSelectionList.Fields.SiteGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 m_DbFields.Add(schPOA.DBFieldItem(ConfigurationPackageOrgAssoc.Fields.OrganizationGUID), View.PackageOrderSelectionList.Fields.OrganizationGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
-                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Is_Private), View.PackageOrderSelectionList.Fields.Is_Private.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.Is_Private), View.PackageOrderSelectionList.Fields.Is_Private.ToString, Unique.Utilities.DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
                 'On 9/12/2011 JIRA CT-636 Add PackageCategoryGUID field to the view to be used in inner join with ConfigurationPackageCategory table.
                 m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.PackageCategoryGUID), View.PackageOrderSelectionList.Fields.PackageCategoryGUID.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
                 'On 1/29/2012 JIRA CT-1405 Add sort order field to get the sort order of the package.
-                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.SortOrder), View.PackageOrderSelectionList.Fields.SortOrder.ToString, Unique.Utilities.DBField.SqlAggregateType.Max, Nothing, Nothing)
+                m_DbFields.Add(schPkgList.DBFieldItem(ConfigurationPackage.Fields.SortOrder), View.PackageOrderSelectionList.Fields.SortOrder.ToString, Unique.Utilities.DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
 
                 Return m_DbFields
             End Function
