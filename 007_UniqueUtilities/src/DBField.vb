@@ -692,8 +692,10 @@ Public Class DBField
     Public Sub New(ByVal p_schema As IClsDataDefinition, ByVal whichField As [Enum], Optional ByVal p_maxLength As Integer? = Nothing, Optional ByVal p_fieldDefaultValue As DbFieldDefault? = Nothing)
         Dim source As DBField = p_schema.DataFields.Item(whichField.ToString)
         If source Is Nothing Then Throw New ArgumentException("The field " & whichField.ToString & " is not in " & p_schema.TableOrViewName & ".", NameOf(whichField))
-        Me.m_TableName = source.m_TableName
-        Me.m_PermName = source.m_PermName
+        ' A view's field points at the table behind the view; the copy reads it from the view.
+        Dim isView As Boolean = Not String.Equals(source.m_TableName, p_schema.TableOrViewName, StringComparison.OrdinalIgnoreCase)
+        Me.m_TableName = If(isView, p_schema.TableOrViewName, source.m_TableName)
+        Me.m_PermName = If(isView, source.NameInView, source.m_PermName)
         Me.m_IsRequired = source.m_IsRequired
         Me.m_DataType = source.m_DataType
         Me.m_MaxLength = If(p_maxLength.HasValue, p_maxLength.Value, source.m_MaxLength)

@@ -63,10 +63,10 @@ Namespace Schema
             ''' the mapping.
             ''' </summary>
             Private Function CreateBillingActionTypeFieldDef(sch As DynamicBillingSubtotal.ViewSchema) As String
-                Return ADOMod.CreateViewFieldFromEnum(String.Empty, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Billing_Action_Type, True), GetType(DTO.Table.BillingPeriodAggregate.BillingActionType))
+                Return ADOMod.CreateViewFieldFromEnum(String.Empty, "Sub." & sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Billing_Action_Type), GetType(DTO.Table.BillingPeriodAggregate.BillingActionType))
             End Function
             Private Function CreateCostTypeFieldDef(sch As DynamicBillingSubtotal.ViewSchema) As String
-                Return ADOMod.CreateViewFieldFromEnum(String.Empty, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Cost_Type, True), GetType(DTO.Table.BillingPeriodAggregate.CostType))
+                Return ADOMod.CreateViewFieldFromEnum(String.Empty, "Sub." & sch.SubTotal.Fn(BillingPeriodAggregate.Fields.Cost_Type), GetType(DTO.Table.BillingPeriodAggregate.CostType))
             End Function
 #End Region
 
@@ -87,11 +87,11 @@ Dim sch As New ViewSchema
 Dim join As New DAOSqlJoin(sql)
 
                     ' [Billing Period] INNER JOIN [Billing Period Run] ON [Billing Period].[GUID]=[Billing Period Run].[Billing_Period_GUID]
-                    join.AddInnerJoin(sch.BillingPeriod.TableName, sch.BillingPeriod.Fn(BillingPeriod.Fields.GUID), sch.Run.TableName, sch.Run.Fn(BillingPeriodRun.Fields.BillingPeriodGUID))
+                    join.AddInnerJoin(sch.BillingPeriod.TableName, sch.BillingPeriod.Fn(BillingPeriod.Fields.GUID), sch.Run.TableName, sch.Run.Fn(BillingPeriodRun.Fields.BillingPeriodGUID), Nothing, "RunSub")
                     ' [Billing Period Run] LEFT OUTER JOIN [Billing Period Aggregate Cost] ON [Billing Period Run].[GUID]=[Billing Period Aggregate Cost].[Billing_Run_GUID]
-                    join.AddLeftOuterJoin(sch.Run.TableName, sch.Run.Fn(BillingPeriodRun.Fields.GUID), sch.SubTotal.TableName, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.BillingRunGUID))
+                    join.AddLeftOuterJoin("RunSub", sch.Run.Fn(BillingPeriodRun.Fields.GUID), sch.SubTotal.TableName, sch.SubTotal.Fn(BillingPeriodAggregate.Fields.BillingRunGUID), Nothing, "Sub")
                     ' [Billing Period] LEFT OUTER JOIN [Billing Fiscal Year] ON [Billing Period].[Billing_Fiscal_Year_GUID]=[Billing Fiscal Year].[GUID]
-                    join.AddLeftOuterJoin(sch.BillingPeriod.TableName, sch.BillingPeriod.Fn(BillingPeriod.Fields.FiscalYearGUID), sch.FiscalYear.TableName, sch.FiscalYear.Fn(BillingFiscalYear.Fields.GUID))
+                    join.AddLeftOuterJoin(sch.BillingPeriod.TableName, sch.BillingPeriod.Fn(BillingPeriod.Fields.FiscalYearGUID), sch.FiscalYear.TableName, sch.FiscalYear.Fn(BillingFiscalYear.Fields.GUID), Nothing, "FY")
                     Return sql.ToString()
                 End Get
             End Property

@@ -84,10 +84,10 @@ Namespace Schema
           isNotFirst = False
           ' The GROUP BY must repeat the pricing-row cost columns exactly as selected. Grouping by
           ' the main-table columns instead would leave the selected costs neither grouped nor
-          ' aggregated.
+          ' aggregated. As in CreateGroupByClause, a field with no aggregate is grouped too.
           strSql.Append(GROUPBY)
           For Each field In Me.ViewFields
-            If field.SqlAggregateTypeValue = DBField.SqlAggregateType.GroupBy Then
+            If field.SqlAggregateTypeValue = DBField.SqlAggregateType.GroupBy OrElse field.SqlAggregateTypeValue = DBField.SqlAggregateType.None Then
               If isNotFirst Then strSql.Append(",")
               If field.NameInView = serviceMain.Fn(EquipmentServiceMain.Fields.One_Time_Cost) Then
                 strSql.Append(pricingHistory.Fn(EquipmentServicePricingHistory.Fields.One_Time_Cost, True))

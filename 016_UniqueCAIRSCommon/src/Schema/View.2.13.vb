@@ -63,6 +63,7 @@ Namespace Schema
                 ' PortGUID comes from SetMain, not PortDetail; the device list view matches
                 ' PortDetail.GUID against this column.
                 m_DbFields.Add(New DBField(_setMain.TableName, _setMain.Fn(SetMain.Fields.PortGUID), Fields.PortGUID.ToString, GetType(System.Guid)))
+                m_DbFields.Add(New DBField(_setMain.TableName, _setMain.Fn(SetMain.Fields.GUID), Fields.SetMainGUID.ToString, GetType(System.Guid)))
                 ' Exposed as SetButtonGUID; the device list view joins set button features,
                 ' call-pickup and intercom members on it.
                 m_DbFields.Add(New DBField(_setButtonFeatures.TableName, _setButtonFeatures.fn(SetButton.Fields.GUID), Fields.SetButtonGUID.ToString, GetType(System.Guid)))

@@ -151,13 +151,13 @@ Namespace Schema
                 m_DbFields.Add(New DBField(ViewNameShared, BuildAssignedFieldSQL(), Fields.Assigned.ToString(), GetType(String)) With {.IncludeTableNameWhenBuildingTextForDbView = False})
                 ' Null when the item has no counted assignment.
                 m_DbFields.Add(New DBField(ViewNameShared, objEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.EquipmentServiceItemGUID), Fields.EquipmentServiceItemGUID.ToString(), GetType(Guid)) With {.IncludeTableNameWhenBuildingTextForDbView = False})
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Rack), Fields.Rack.ToString(), DBField.SqlAggregateType.Min)
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Shelf), Fields.Shelf.ToString(), DBField.SqlAggregateType.Min)
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Bin), Fields.Bin.ToString(), DBField.SqlAggregateType.Min)
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_1), Fields.Item_Information_1.ToString(), DBField.SqlAggregateType.Min)
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_2), Fields.Item_Information_2.ToString(), DBField.SqlAggregateType.Min)
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_3), Fields.Item_Information_3.ToString(), DBField.SqlAggregateType.Min)
-                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_4), Fields.Item_Information_4.ToString(), DBField.SqlAggregateType.Min)
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Rack), Fields.Rack.ToString())
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Shelf), Fields.Shelf.ToString())
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Bin), Fields.Bin.ToString())
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_1), Fields.Item_Information_1.ToString())
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_2), Fields.Item_Information_2.ToString())
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_3), Fields.Item_Information_3.ToString())
+                m_DbFields.Add(objEquipmentServiceItem(EquipmentServiceItem.Fields.Item_Information_4), Fields.Item_Information_4.ToString())
 
                 Return m_DbFields
             End Function

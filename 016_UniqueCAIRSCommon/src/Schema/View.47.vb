@@ -453,13 +453,13 @@ Partial Public Class View
 
             m_DbFields = New DBFieldCollection
 
-            m_DbFields.Add(New DBField(tblEquipmentServiceAssignedItem.TableName, tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.Max))
+            m_DbFields.Add(New DBField(tblEquipmentServiceAssignedItem.TableName, tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.GroupBy))
             m_DbFields.Add(New DBField(tblEquipmentServiceAssignedItem.TableName, tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.Delete_Date), Fields.Delete_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.Max))
             m_DbFields.Add(New DBField(tblEquipmentServiceBilledRecurring.TableName, tblEquipmentServiceBilledRecurring.Fn(EquipmentServiceBilledRecurring.Fields.Bill_To_Date), Fields.Last_Bill_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.Min))
             ' Last_Run_Date is read from the view by its ViewName rather than from a base table.
-            ' Max lets it sit beside the GROUP BY, because SQL requires an ungrouped column to be
-            ' aggregated.
-            m_DbFields.Add(New DBField(tblLastRunDate.ViewName, tblLastRunDate.Fn(BilledAssignmentItemLastRunDate.Fields.Last_Run_Date), Fields.Last_Run_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.Max))
+            ' Rows are grouped per item (GUID); the item's one Last_Run_Date is grouped too, so
+            ' the HAVING may compare it.
+            m_DbFields.Add(New DBField(tblLastRunDate.ViewName, tblLastRunDate.Fn(BilledAssignmentItemLastRunDate.Fields.Last_Run_Date), Fields.Last_Run_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.GroupBy))
 
 
             Return m_DbFields
