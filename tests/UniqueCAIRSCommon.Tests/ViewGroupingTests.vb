@@ -8,7 +8,7 @@ Public Class ViewGroupingTests
 
     <Fact>
     Public Sub ViewWithEveryFieldAggregatedWritesNoGroupBy()
-        Assert.EndsWith(" FROM AcctPaymentsAndAdjustments", Sql(New View.AcctTotalPaymentAdjustment))
+        Assert.EndsWith(" FROM EquipmentServiceBilledOneTime", Sql(New View.BillReportOneTimeByAssignment))
     End Sub
 
     <Fact>

@@ -86,7 +86,7 @@ Namespace Schema
         Next
 
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(FieldsSchemaRef.ViewFieldItem(Schema.View.PortalConsolidatedCharges.Fields.BillingAccountGUID), [Enum].GetName(GetType(Fields), Fields.BillingAccountGUID), DBField.SqlAggregateType.MIN, Nothing, Nothing)
+        m_DbFields.Add(FieldsSchemaRef.ViewFieldItem(Schema.View.PortalConsolidatedCharges.Fields.BillingAccountGUID), [Enum].GetName(GetType(Fields), Fields.BillingAccountGUID), DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
         ' The MAX of Due_Date is exposed as Last_Full_Payment_Date: the latest due date among rows
         ' that pass the WHERE filter.
         m_DbFields.Add(FieldsSchemaRef.ViewFieldItem(Schema.View.PortalConsolidatedCharges.Fields.Due_Date), [Enum].GetName(GetType(Fields), Fields.Last_Full_Payment_Date), DBField.SqlAggregateType.MAX, Nothing, Nothing)

@@ -71,7 +71,7 @@ Namespace Schema
         Next
 
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(FieldsSchemaRef.ViewFieldItem(Schema.View.AcctPaymentsAndAdjustments.Fields.BillingAccountGUID), [Enum].GetName(GetType(Fields), Fields.BillingAccountGUID), DBField.SqlAggregateType.MIN, Nothing, Nothing)
+        m_DbFields.Add(FieldsSchemaRef.ViewFieldItem(Schema.View.AcctPaymentsAndAdjustments.Fields.BillingAccountGUID), [Enum].GetName(GetType(Fields), Fields.BillingAccountGUID), DBField.SqlAggregateType.GroupBy, Nothing, Nothing)
         ' The SUM of Amount_Received becomes the pending total. An account with no pending rows
         ' produces no row here at all, not a zero.
         m_DbFields.Add(FieldsSchemaRef.ViewFieldItem(Schema.View.AcctPaymentsAndAdjustments.Fields.Amount_Received), [Enum].GetName(GetType(Fields), Fields.Total_Pending_Payment_Amount), DBField.SqlAggregateType.SUM, Nothing, Nothing)

@@ -70,7 +70,7 @@ Namespace Schema
             Private Function GetFields() As DBFieldCollection
                 Dim query As New QuerySchema
                 Dim returnVal As New DBFieldCollection()
-                returnVal.Add(query.Total.ViewFieldItem(BillingRunVendorCallTotals.Fields.BillingRunGUID), Fields.BillingRunGUID.ToString, DBField.SqlAggregateType.Min)
+                returnVal.Add(query.Total.ViewFieldItem(BillingRunVendorCallTotals.Fields.BillingRunGUID), Fields.BillingRunGUID.ToString, DBField.SqlAggregateType.GroupBy)
                 ' Total_Calls is counted, not summed. The result is the number of rows per group
                 ' with a non-null Total_Calls, so three such rows give 3 whatever values they
                 ' hold.

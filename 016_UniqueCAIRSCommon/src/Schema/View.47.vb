@@ -335,9 +335,9 @@ Partial Public Class View
 
             m_DbFields = New DBFieldCollection
 
-            ' GUID is wrapped in Max and Billed_Date in Min. EquipmentServiceItemLastBilledList
+            ' Rows are grouped per item GUID and Billed_Date is taken with Min. EquipmentServiceItemLastBilledList
             ' joins on this GUID and compares its billed dates against this date.
-            m_DbFields.Add(New DBField(tblEquipmentServiceAssignedItem.TableName, tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.Max))
+            m_DbFields.Add(New DBField(tblEquipmentServiceAssignedItem.TableName, tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.GroupBy))
             m_DbFields.Add(New DBField(tblBilledHistoryTable.TableName, tblBilledHistoryTable.Fn(BilledHistory.Fields.Billed_Date), Fields.Last_Run_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.Min))
 
             Return m_DbFields
