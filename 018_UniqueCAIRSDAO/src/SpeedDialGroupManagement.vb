@@ -13,7 +13,7 @@ Public Class SpeedDialGroupManagement
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim opt As New DAOBaseHelper(New Common.Actions.SpeedDialGroupManagement, "SpeedDialGroupManagement")
-        opt.PrimarySortField = Schema.View.SpeedDialGroupManagement.Fields.SPEEDDIALGROUPNAME.ToString
+        opt.PrimarySortField = Schema.View.SpeedDialGroupManagement.Fields.Speed_Dial_Name.ToString
         opt.SourceSchema = New Schema.View.SpeedDialGroupManagement
 
         opt.Displays.InsertUpdate = "SpeedDialGroupManagement.InsertUpdate"

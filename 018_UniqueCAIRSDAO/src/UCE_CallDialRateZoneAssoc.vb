@@ -23,7 +23,7 @@ Public Class UCE_CallDialRateZoneAssoc
     Dim daoSettings As New DAOBase.DAOBaseHelper(New Actions.UCE_CallDialRateZoneAssoc, "Dial Code Rates")
     With daoSettings
       .SourceSchema = New Schema.UCE_CallDialRateZoneAssoc()
-      .PrimarySortField = Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID.ToString
+      .PrimarySortField = Schema.View.UCECallDialRateZoneList.Fields.Code.ToString
       .Displays.InsertUpdate = "UCECallDialRateZoneList.InsertUpdate"
       .Displays.List = "UCECallDialRateZoneList.List"
       ' List and edit rows are filtered by this column, so every link belongs to exactly one

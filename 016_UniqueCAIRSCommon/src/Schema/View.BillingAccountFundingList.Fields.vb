@@ -51,6 +51,7 @@ Namespace Schema
                 NumberOfPayments
                 ' The payment's interest (018 BillingAccountFunding's lists).
                 Interest
+                ServicePeriodStart
             End Enum
         End Class
     End Class

@@ -154,6 +154,7 @@ Namespace Schema
                 m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Change_Given), Fields.Change_Given.ToString, GetType(Decimal)))
                 m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Net_Payment), Fields.Net_Payment.ToString, GetType(Decimal)))
                 m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Interest), Fields.Interest.ToString, GetType(Decimal)))
+                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.ServicePeriodStart), Fields.ServicePeriodStart.ToString, GetType(DateTime)))
                 m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Check_Number), Fields.Check_Number.ToString, GetType(String)))
                 m_DbFields.Add(myFunding(BillingAccountFunding.Fields.Check_Status), Fields.Check_Status.ToString)
 
