@@ -1,30 +1,12 @@
 // Stand-ins for the parts of the dynamic billing engine that 018's BillingRun and
-// CustomerCodeNoticeMain reach in a line: the funding report export (Report.BuildExcelReport; the
-// billing report templates are 021 Report.StandardActions), the run warnings that
+// CustomerCodeNoticeMain reach in a line (the funding report export and the billing report templates
+// are 021 Report.BuildExcelReport and Report.StandardActions): the run warnings that
 // check a run's computed bill (Warnings.BillingWarnings) and the rollback of a billing period
 // (Rollback.RollbackBillPeriodManager). No part holds the engine; these classes do no work.
 using System;
 using Unique.Framework.CESService;
 using Unique.Model;
 using Unique.Utilities;
-
-namespace Unique.Framework.Billing.Dynamic.Report
-{
-    /// <summary>
-    /// Stand-in: the dynamic funding report export (018 CustomerCodeNoticeMain's attachment) is
-    /// not part of this build.
-    /// </summary>
-    public static class BuildExcelReport
-    {
-        /// <summary>
-        /// Exports nothing: no attachment (null, and the file name stays as given).
-        /// </summary>
-        public static byte[] ExportDynamicFundingData(Unique.Framework.Security.Model.UserPrivileges p_user, Guid customerCodeGuid, ref string fileName)
-        {
-            return null;
-        }
-    }
-}
 
 namespace Unique.Framework.Billing.Dynamic.Warnings
 {
