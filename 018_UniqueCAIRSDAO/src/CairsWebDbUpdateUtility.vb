@@ -2,7 +2,7 @@ Imports Unique.CoreBase
 Imports Unique.Utilities
 Imports Unique.Meta
 Imports Ionic.Zip
-Public Class CairsWebDbUpdateUtility
+Public Class DbUpdateUtility
     Inherits DAOBase
 
 

@@ -3,7 +3,7 @@ Imports Unique.CAIRS.Common.Actions
 Imports Unique.Framework.DAO
 Imports Unique.Utilities
 Imports Unique.CoreBase
-Public Class SubscriberDirectoryAssoc
+Public Class SubscriberDirExtensionAssoc
     Inherits DAOBase
 
     Public Sub New()
