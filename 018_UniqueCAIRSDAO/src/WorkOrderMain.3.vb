@@ -423,7 +423,7 @@ Partial Public Class WorkOrderMain
 
 		' This runs after either build path, so the order's work flow records already exist
 		' when the billed assignment is added.
-		WorkOrderOrderCreation.AddRelatedBilledAssignment(workOrderGuid)
+		Unique.Framework.Orders.Data.StandardActions.AddRelatedBilledAssignment(workOrderGuid)
 	End Sub
 
 	''' <summary>

@@ -191,7 +191,7 @@ Partial Public Class WorkOrderMain
     ''' request.
     ''' </summary>
     Private Sub DoInsertFromAPI(ByVal p_modelState As ModelState)
-        WorkOrderOrderCreation.AddOrderFromAPI(p_modelState, m_UserPrivs.CoreUser)
+        Unique.Framework.Orders.Data.StandardActions.AddOrderFromAPI(p_modelState, m_UserPrivs.CoreUser)
     End Sub
 
 #End Region ''region " ManageCustomActionKey "

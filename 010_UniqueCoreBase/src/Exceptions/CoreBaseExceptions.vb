@@ -56,6 +56,22 @@ Namespace Exceptions
     End Class
 
     ''' <summary>
+    ''' Raised by a data handler given an action key that it does not handle.
+    ''' </summary>
+    <Serializable()>
+    Public Class InvalidActionKeyException
+        Inherits WelbeNexException
+
+        Public Sub New(ByVal actionKey As String)
+            MyBase.New("The action " & actionKey & " is not valid for this data object.")
+        End Sub
+
+        Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' Raised when the user's profile gives no privilege on a display that is asked for.
     ''' </summary>
     <Serializable()>

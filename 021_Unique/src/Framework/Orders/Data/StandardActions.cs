@@ -5,13 +5,10 @@ using Unique.Framework.Orders.Data.LatePayment;
 using Unique.Utilities;
 using Unique.Framework.Orders.Data;
 using Unique.Bindable;
-using Unique.DTO.Table.WorkOrderAssignmentQueue;
-using Unique.DTO.Table.PersonalBilledAssignment;
 using Unique.Framework.Security.Model;
 using Unique.CAIRS.API.Area.WorkOrder.Model;
 using Unique.CAIRS.API.Utility;
 using Newtonsoft.Json;
-using Unique.DTO.Table.Status;
 using System.Linq.Expressions;
 using Unique.DTO.Table.WorkOrderMain;
 using Unique.Framework.Dropdown.Data;
@@ -20,7 +17,6 @@ using Unique.CoreBase.Root.DAOCore;
 using Unique.DTO.Table.LatePaymentActions;
 using Unique.Framework.ClassicBilling.LatePayment.Model.Document;
 using Unique.Framework.Billing.Dynamic.WorkOrder;
-using Unique.Framework.Log.Data;
 
 
 namespace Unique.Framework.Orders.Data
