@@ -7,69 +7,13 @@ using Unique.Framework.NetworkDevice;
 using Unique.Meta.Primitive;
 using Unique.Utilities;
 
-// The models of the port connection screen (FrmManageNetworkConnection / ManageConnectionViewModel):
-// the connection being made (a port or jack on the access side and one on the trunk side), the
-// request to show a row the lists do not hold yet, the port/jack filter both lists share, and the
-// row kinds the drill-down returns besides plain levels.
+// The screen-side models of the port connection screen (FrmManageNetworkConnection /
+// ManageConnectionViewModel): the request to show a row the lists do not hold yet, the port/jack
+// filter both lists share, and the connection being made. The models the server shares
+// (PortConnectionModel, SingleConnectedPortModel, AdapterDropModel, CrossJackDropModel) are in 021
+// Framework/NetworkDevice.
 namespace Unique.CAIRS.WPF.Areas.NetworkDevice
 {
-    /// <summary>One side of a connection: the port or jack picked on it (null: none yet).</summary>
-    [Serializable]
-    public class SingleConnectedPortModel : BasePropertyManager
-    {
-        public SingleConnectedPortModel(PortMode portMode)
-        {
-            PortMode = portMode;
-        }
-
-        /// <summary>The side (Access or Trunk).</summary>
-        public PortMode PortMode { get; private set; }
-
-        private NetworkDropModel m_Port;
-        public NetworkDropModel Port
-        {
-            get { return m_Port; }
-            set { SetPropertyField(ref m_Port, value); }
-        }
-    }
-
-    /// <summary>
-    /// The connection to save or remove ("Data" of NetworkDevicePort.UPDATE.Connection and
-    /// DELETE.Disconnect): its access side and its trunk side.
-    /// </summary>
-    [Serializable]
-    public class PortConnectionModel : BasePropertyManager
-    {
-        public PortConnectionModel()
-        {
-            m_Access = new SingleConnectedPortModel(PortMode.Access);
-            m_Trunk = new SingleConnectedPortModel(PortMode.Trunk);
-        }
-
-        private SingleConnectedPortModel m_Access;
-        public SingleConnectedPortModel Access
-        {
-            get { return m_Access; }
-            set { SetPropertyField(ref m_Access, value); }
-        }
-
-        private SingleConnectedPortModel m_Trunk;
-        public SingleConnectedPortModel Trunk
-        {
-            get { return m_Trunk; }
-            set { SetPropertyField(ref m_Trunk, value); }
-        }
-
-        /// <summary>A copy with sides of its own (the same port rows), so clearing the form does not change it.</summary>
-        public PortConnectionModel Clone()
-        {
-            var copy = new PortConnectionModel();
-            copy.Access.Port = Access?.Port;
-            copy.Trunk.Port = Trunk?.Port;
-            return copy;
-        }
-    }
-
     /// <summary>A row the screen is asked to show on one side (a level or port picked in the connection pane).</summary>
     public class PartialItemRequestedEventArgs : EventArgs
     {
@@ -134,22 +78,6 @@ namespace Unique.CAIRS.WPF.Areas.NetworkDevice
         private void OnFilterChanged(string propertyName)
         {
             FilterChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
-        }
-    }
-
-    /// <summary>A network adapter type of the "NetworkDeviceAdapterType" list.</summary>
-    [Serializable]
-    public class AdapterDropModel : NetworkDropModel
-    {
-    }
-
-    /// <summary>A jack (a CrossConnect row) of the drill-down.</summary>
-    [Serializable]
-    public class CrossJackDropModel : NetworkDropModel
-    {
-        public CrossJackDropModel()
-        {
-            RecordType = PortDrilldownLoader.CrossConnectRecordType;
         }
     }
 
