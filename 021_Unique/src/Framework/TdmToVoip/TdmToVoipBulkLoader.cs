@@ -4,14 +4,11 @@ using System.Diagnostics;
 using System.Linq;
 using System.Text;
 using Unique.DTO.Table.Switch;
-using Unique.Framework.CoreBase;
 using Unique.Framework.TdmToVoip.Converters;
 using Unique.Lib.Model.Display;
-using Unique.Lib.Schema;
 using Unique.Framework.TdmToVoip.Converters.Switch;
 using Unique.Framework.Security.Model;
 using static Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Helpers;
-using Unique.Framework.TdmToVoip.Switch;
 using Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion;
 
 
