@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
+using System.Reflection;
 using Unique.Framework.Security.Model;
 using Unique.Framework.TdmToVoipDAO;
 using Unique.Lib.Model.Display;
@@ -59,6 +61,26 @@ namespace Unique.Framework.TdmToVoip.Converters
         protected abstract string AssignmentVoipSetColumn { get; }
 
         protected abstract void PointAssignmentAtVoipSet(Assignment assignment, Guid voipSetGuid);
+
+        /// <summary>
+        /// An existing set's CAIRS record takes the association set's Main_ values as the detail
+        /// forms merge them: a field the associations leave null keeps its value; otherwise
+        /// AssociatedListBase.GetValue chooses (the mapped value when the record's is empty or the
+        /// field is marked to overwrite). The skipped fields keep theirs.
+        /// </summary>
+        protected static void MergeIntoExistingRecord(object record, object mapped, AssociatedListBase associations, IEnumerable<string> fields, params string[] skipped)
+        {
+            List<string> overwriteFields = associations.GetOverwriteFieldsByFieldGroupName("Main_");
+            foreach (string field in fields.Where(f => !skipped.Contains(f)))
+            {
+                PropertyInfo property = record.GetType().GetProperty(field.Replace("_", ""));
+                object value = property == null ? null : property.GetValue(mapped);
+                if (value == null) continue;
+                object existing = property.GetValue(record);
+                if (associations.GetValue(existing == null ? string.Empty : existing.ToString(), field, value.ToString(), overwriteFields) == value.ToString())
+                    property.SetValue(record, value);
+            }
+        }
 
         /// <summary>
         /// The fields of the association set that failed to convert become warnings of the item;

@@ -8,15 +8,16 @@ using Unique.SwitchAPI.AS5300;
 using Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion;
 using Unique.Utilities;
 using Actions = Unique.CAIRS.Common.Actions;
+using AS5300PhoneFields = Unique.Lib.Model.Constant.AS5300Phone;
 using PhoneDTO = Unique.DTO.Table.AS5300Phone.DTOBasic;
 
 namespace Unique.Framework.TdmToVoip.Converters.Switch
 {
     /// <summary>
     /// Converts a TDM set to a set on an AS5300 switch, as the AS5300 detail form does for one set:
-    /// the association set gives the AS5300Phone row and the switch sections, the set is read from
-    /// the switch (a new set's defaults) and sent back with them through its admin service; a new set
-    /// takes the bulk run's default password.
+    /// the association set gives the AS5300Phone row (merged into an existing set's record) and the
+    /// switch sections, the set is read from the switch (a new set's defaults) and sent back with
+    /// them through its admin service; a new set takes the bulk run's default password.
     /// </summary>
     public class As5300Converter : ConverterBase
     {
@@ -29,12 +30,22 @@ namespace Unique.Framework.TdmToVoip.Converters.Switch
             var ms = new ModelState(Actions.TdmToVoipConversion.GetAssociatedAs5300Data);
             ms.HashTable["TdmToVoipData"] = Transferer;
             string json = (string)As5300BuildActions.DoTdmToVoipAssociationsForAs5300(ref ms);
-            AddFieldWarnings(JsonConvert.DeserializeObject<As5300AssociatedList>(json).ERRORS);
+            var associations = JsonConvert.DeserializeObject<As5300AssociatedList>(json);
+            AddFieldWarnings(associations.ERRORS);
 
             bool existing = Transferer.UpdateExistingSet;
+            PhoneDTO phone = associations.As5300Phone;
+            if (existing)
+            {
+                phone = CommonQuery<PhoneDTO>.Single(Transferer.VoipData.ExistingMainGuid);
+                // As the detail form: the existing set keeps its identity, site and switch.
+                MergeIntoExistingRecord(phone, associations.As5300Phone, associations, AS5300PhoneFields.Fields, "GUID", "SiteGUID", "SwitchGUID");
+            }
+
             var setMs = new ModelState(existing ? Actions.AS5300Phone.Update : Actions.AS5300Phone.Insert);
             setMs.HashTable["SwitchGUID"] = Transferer.VoipData.SwitchGuid;
             setMs.HashTable["GUID"] = Transferer.VoipData.ExistingMainGuid;
+            setMs.HashTable["DTOSingle"] = phone;
             // The switch conversation: the set as the switch holds it, or a new set's defaults.
             IBindingMaster detail = existing ? AS5300DataAccess.LoadExistingSet(setMs) : AS5300DataAccess.LoadNewSet(setMs);
 
@@ -44,12 +55,10 @@ namespace Unique.Framework.TdmToVoip.Converters.Switch
             As5300BuildActions.DoInsertAssociatedDataIntoSet(ref setMs);
             if (existing)
             {
-                setMs.HashTable["DTOSingle"] = CommonQuery<PhoneDTO>.Single(Transferer.VoipData.ExistingMainGuid);
                 AS5300DataAccess.UpdateExistingSet(setMs, detail);
             }
             else
             {
-                setMs.HashTable["DTOSingle"] = JsonConvert.DeserializeObject<As5300AssociatedList>(json).As5300Phone;
                 setMs.HashTable["Password"] = Transferer.PasswordForNewVoipBuild;
                 Transferer.VoipData.ExistingMainGuid = AS5300DataAccess.CreateNewSet(setMs, detail, Guid.Empty).GUID;
             }
