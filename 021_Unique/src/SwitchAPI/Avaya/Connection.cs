@@ -3,10 +3,10 @@ using System.Text;
 using System.Text.RegularExpressions;
 using System.Xml.Serialization;
 using Unique.DTO.Table;
-using Unique.ServiceManagerLogging;
+using ServiceManagerLogging = Unique.DTO.Table.ServiceManagerLogging;
 using Unique.NetworkTools.SSHConsole;
 using Renci.SshNet;
-using Unique.SwitchSyncAPI.Foundation;
+using SwitchConnection = Unique.DTO.Table.SwitchConnection;
 using Unique.SwitchAPI.Foundation.Switch;
 
 namespace Unique.SwitchAPI.Avaya

@@ -35,5 +35,10 @@ namespace Unique.SwitchAPI.Cisco
         /// </summary>
         [Column("CUCM_GUID")]
         public Guid CUCMGuid { get; set; }
+
+        /// <summary>
+        /// The uuid of the gateway the phone is an endpoint of; null for a phone on no gateway.
+        /// </summary>
+        public Guid? GatewayId { get; set; }
     }
 }

@@ -68,6 +68,12 @@ namespace Unique.SwitchAPI.Foundation.Switch
         public string ClientIPorHostName { get; set; }
         public byte? SecurityProtocolType { get; set; }
 
+        /// <summary>The main connection's address to connect to: its client address, else its IP address.</summary>
+        public string ResolveIPorHostName
+        {
+            get { return string.IsNullOrEmpty(ClientIPorHostName) ? IPAddress : ClientIPorHostName; }
+        }
+
         /// <summary>True once a main connection has been set from a complete connection record.</summary>
         public bool ConnectionInfoExists { get; set; }
 
