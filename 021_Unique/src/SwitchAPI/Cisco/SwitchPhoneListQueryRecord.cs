@@ -40,5 +40,16 @@ namespace Unique.SwitchAPI.Cisco
         /// The uuid of the gateway the phone is an endpoint of; null for a phone on no gateway.
         /// </summary>
         public Guid? GatewayId { get; set; }
+
+        /// <summary>
+        /// The switch's id of the gateway endpoint (member) the phone is, as text.
+        /// </summary>
+        public string GatewayEndpointIdString { get; set; }
+
+        /// <summary>
+        /// The phone's confidential access level (the switch's enum value) and mode ("None", "Fixed", "Variable").
+        /// </summary>
+        public string ConfidentialAccessLevel { get; set; }
+        public string ConfidentialAccessMode { get; set; }
     }
 }

@@ -6,8 +6,9 @@ namespace Unique.SwitchAPI.Cisco.DataTransfer
 {
     /// <summary>
     /// The certificate authority proxy function (CAPF) settings of a Cisco phone: how the phone
-    /// authenticates for its certificate ("By Authentication String", "By Null String", ...) and the
-    /// authentication string used with the first mode.
+    /// authenticates for its certificate ("By Authentication String", "By Null String", ...), the
+    /// authentication string used with the first mode, the certificate operation with its key size,
+    /// the date it completes by and its status.
     /// </summary>
     [Serializable]
     public class CertificationAuthorityProxyFunctionInformation : BasePropertyManager
@@ -20,6 +21,10 @@ namespace Unique.SwitchAPI.Cisco.DataTransfer
 
         public SelectableTextField AuthenticationMode { get; private set; }
         public SimpleField<string> AuthenticationString { get; private set; }
+        public SimpleField<string> CertificateOperation { get; private set; } = new SimpleField<string>();
+        public SimpleField<string> KeySize { get; private set; } = new SimpleField<string>();
+        public SimpleField<string> OperationCompletesBy { get; private set; } = new SimpleField<string>();
+        public SimpleField<string> CertificateOperationStatus { get; private set; } = new SimpleField<string>();
     }
 
     /// <summary>

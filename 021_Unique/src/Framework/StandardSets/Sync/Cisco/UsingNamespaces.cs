@@ -14,3 +14,7 @@ namespace Unique.Lib.Main { }
 namespace Unique.Lib.Model.Base { }
 namespace Unique.Lib.Utility.ExtensionHelpers { }
 namespace Unique.SwitchAPI.Shared { }
+// Named by CiscoSyncPhoneComparison.cs, whose types are in the namespaces that Sync/Generic declares.
+namespace Unique.Lib.Model.Definition { }
+namespace Unique.Sync.GenericDTOs { }
+namespace Unique.Sync.SetTypeDefinitions.Cisco { }
