@@ -11,7 +11,7 @@ namespace Unique.SwitchAPI.Cisco
 {
     /// <summary>
     /// The Cisco switch sync service (WindowService.CiscoSwitchSync, and CiscoChangesOnlySwitchSync for
-    /// the changes-only run): each Unified CM switch is connected, its change queue decides whether and
+    /// the changes-only run): for each Unified CM switch its change queue decides whether and
     /// which phones to sync (ChangeManager), and its phone list is read. The conversation with the
     /// switch (the change queue, the phone list) stops at the device, which can't be reached from this
     /// build; a switch that fails is logged and the next one synced, and the failures are reported in
@@ -46,7 +46,6 @@ namespace Unique.SwitchAPI.Cisco
         private static void SyncSwitch(SwitchInstance mySwitch, bool changesOnlyService)
         {
             mySwitch.LogCESMessage("Beginning the Cisco sync of the switch " + mySwitch.Name + ".", NotificationLevel.Minimal);
-            mySwitch.Connect(true);
             ChangeManager changeManager = new ChangeManager(mySwitch);
             changeManager.Initialize(changesOnlyService);
             if (changesOnlyService && !changeManager.ShouldRunSync())
