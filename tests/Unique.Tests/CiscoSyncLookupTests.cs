@@ -50,3 +50,37 @@ namespace Unique.Tests
         }
     }
 }
+
+namespace Unique.Tests
+{
+    /// <summary>
+    /// The Cisco phone comparison: each compared field is recorded as matching or not.
+    /// </summary>
+    public class CiscoSyncPhoneComparisonTests
+    {
+        private static System.Collections.Generic.Dictionary<string, bool> Compare(Unique.Sync.GenericClasses.SyncComparisonBase comparison)
+        {
+            typeof(Unique.Sync.GenericClasses.SyncComparisonBase).GetMethod("LoadComparisonDictionary", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(comparison, null);
+            return comparison.MatchDictionary;
+        }
+
+        private static Unique.Sync.Record.CairsCiscoRecordSyncPackage Package(string cairsDeviceName, string switchDeviceName)
+        {
+            return new Unique.Sync.Record.CairsCiscoRecordSyncPackage
+            {
+                CairsRecord = new Unique.Sync.Record.CairsCiscoRecord { StandardSetCiscoAssociation = new Unique.Lib.Model.Display.StandardSetCiscoPhoneAssoc { CiscoDeviceName = cairsDeviceName } },
+                SwitchRecord = new Unique.SwitchAPI.Cisco.DataTransfer.CompletePhoneRecord { DeviceName = switchDeviceName }
+            };
+        }
+
+        [Fact]
+        public void NoTextMatchesEmptyTextAndOtherTextDoesNot()
+        {
+            var lookup = new Unique.Sync.Lookup.CiscoSyncLookup(new Unique.SwitchAPI.Cisco.SwitchInstance { Guid = System.Guid.NewGuid() });
+
+            Assert.True(Compare(new Unique.Framework.StandardSets.Sync.Cisco.CiscoStandardSetAssociationExistingComparison(Package(null, ""), lookup))["CiscoDeviceName"]);
+            Assert.True(Compare(new Unique.Framework.StandardSets.Sync.Cisco.CiscoStandardSetAssociationExistingComparison(Package("SEP0001", "SEP0001"), lookup))["CiscoDeviceName"]);
+            Assert.False(Compare(new Unique.Framework.StandardSets.Sync.Cisco.CiscoStandardSetAssociationExistingComparison(Package("SEP0001", "SEP0002"), lookup))["CiscoDeviceName"]);
+        }
+    }
+}
