@@ -19,7 +19,7 @@ namespace Unique.SwitchAPI.Cisco
     /// </summary>
     public class CiscoSync
     {
-        public const string ChangesOnlyActionKey = "WindowService.CiscoChangesOnlySwitchSync";
+        private const string ChangesOnlyActionKey = "WindowService.CiscoChangesOnlySwitchSync";
 
         public static void ManageSync(ModelState p_modelState, UserPrivileges p_userPrivileges)
         {
@@ -55,11 +55,10 @@ namespace Unique.SwitchAPI.Cisco
                 mySwitch.LogCESMessage(mySwitch.Name + ": no changes to sync.", NotificationLevel.Minimal);
                 return;
             }
-            // The phones to sync are the switch's phones that the change queue lets through
-            // (ChangeManager.ShouldSyncRecord); reading them is the next call of the switch.
+            // The phones to sync are those of the switch's phone list that the change queue lets
+            // through (ChangeManager.ShouldSyncRecord), each read from the switch in turn.
             bool verifyGatewayFound = false;
             SwitchQuery.QueryPhoneListForSync(mySwitch, ref verifyGatewayFound);
-            changeManager.UpdateQueueInfoForChanges();
         }
     }
 }
