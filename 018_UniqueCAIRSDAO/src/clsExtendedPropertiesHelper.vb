@@ -22,7 +22,7 @@ Public Class clsExtendedPropertiesHelper
     Public ReadOnly Property CustomFieldName() As String
         Get
             ' DBNull.ToString returns an empty string, so a null label or mask reads as "".
-            Return rcExtProp(Schema.FieldCustomization.Fields.CustomFieldLabel.ToString).ToString
+            Return rcExtProp(Schema.FieldCustomization.Fields.Custom_Field_Name.ToString).ToString
         End Get
     End Property
 
@@ -34,31 +34,31 @@ Public Class clsExtendedPropertiesHelper
 
     Public ReadOnly Property MinLength() As Int32?
         Get
-            Return ConvHelper.TryInteger(rcExtProp(Schema.FieldCustomization.Fields.MinLength.ToString))
+            Return ConvHelper.TryInteger(rcExtProp(Schema.FieldCustomization.Fields.Minimum_Length.ToString))
         End Get
     End Property
 
     Public ReadOnly Property MaxLength() As Int32?
         Get
-            Return ConvHelper.TryInteger(rcExtProp(Schema.FieldCustomization.Fields.MaxLength.ToString))
+            Return ConvHelper.TryInteger(rcExtProp(Schema.FieldCustomization.Fields.Maximum_Length.ToString))
         End Get
     End Property
 
     Public ReadOnly Property IsDropDown() As Boolean?
         Get
-            Return ConvHelper.TryBoolean(rcExtProp(Schema.FieldCustomization.Fields.IsDropDown.ToString))
+            Return ConvHelper.TryBoolean(rcExtProp(Schema.FieldCustomization.Fields.Is_Drop_Down.ToString))
         End Get
     End Property
 
     Public ReadOnly Property IsRequired() As Boolean?
         Get
-            Return ConvHelper.TryBoolean(rcExtProp(Schema.FieldCustomization.Fields.IsRequired.ToString))
+            Return ConvHelper.TryBoolean(rcExtProp(Schema.FieldCustomization.Fields.Required_By_Admin.ToString))
         End Get
     End Property
 
     Public ReadOnly Property IsCurrency() As Boolean?
         Get
-            Return ConvHelper.TryBoolean(rcExtProp(Schema.FieldCustomization.Fields.IsCurrency.ToString))
+            Return ConvHelper.TryBoolean(rcExtProp(Schema.FieldCustomization.Fields.Is_Currency.ToString))
         End Get
     End Property
 

@@ -140,21 +140,6 @@ Namespace Schema
         Required_By_System
         Custom_Field_Help
         Visible_In_SP
-        IsDropDown
-        TableName
-        FieldName
-        CustomFieldName
-        MaxLength
-        MinLength
-        RequiredByAdmin
-        Is_Money
-        CustomFieldLabel
-        IsRequired
-        IsCurrency
-        TableNameInView
-        FieldNameInView
-        ViewField
-        CustomCaption
     End Enum
 End Class
 
