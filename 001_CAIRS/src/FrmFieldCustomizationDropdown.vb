@@ -65,7 +65,7 @@ Public Class FrmFieldCustomizationDropdown
         ds.Tables.Add(FieldCustomizationTable.Table)
         ms.HashTable("DataSet") = ds
         ' "Field_Name" carries the IsDropDown column name here, not the customized field's name.
-        ms.HashTable("Field_Name") = Common.Schema.FieldCustomization.Fields.IsDropDown.ToString
+        ms.HashTable("Field_Name") = Common.Schema.FieldCustomization.Fields.Is_Drop_Down.ToString
 
         If Not WinController.TransferControl(ms, Me, True) Then Return False
         Return MyBase.SaveList_BeforeSave()

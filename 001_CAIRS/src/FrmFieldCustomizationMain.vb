@@ -78,9 +78,9 @@ Public Class FrmFieldCustomizationMain
         ' Get Relevant field info for the currently selected field
         Dim fieldInfoDs As DataSet = m_frmList.TreeController.PrimaryBand.BandDataSet
         Dim maxLengthTable As DataTable = fieldInfoDs.Tables("MaxLength")
-        Dim tbl As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.TableName, False)).ToString
-        Dim fieldName As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.FieldName, False)).ToString
-        Dim fieldDisplayName As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.CustomFieldName, False)).ToString
+        Dim tbl As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.Table_Name, False)).ToString
+        Dim fieldName As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.Original_Field_Name, False)).ToString
+        Dim fieldDisplayName As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name, False)).ToString
 
         ' GetFieldActualMaxLength returns 0 when the field has no MaxLength row, and such fields
         ' are refused here. The 255 upper limit is applied only when the IsDropDown cell is
@@ -94,7 +94,7 @@ Public Class FrmFieldCustomizationMain
         End If
 
         ' Ensure IsDropDown is set to true
-        rowManager.RelatedGridRow.Cells(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.IsDropDown, False)).Value = True
+        rowManager.RelatedGridRow.Cells(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.Is_Drop_Down, False)).Value = True
 
         ' Perform final checks then display custom dropdown form for the selected fields
         Dim existingDropdownForm As FrmFieldCustomizationDropdown = Nothing
@@ -173,11 +173,11 @@ Public Class FrmFieldCustomizationMain
             Return
         End If
 
-        Dim MAX_LENGTH_COLUMN As String = Common.Schema.FieldCustomization.Fields.MaxLength.ToString
-        Dim MIN_LENGTH_COLUMN As String = Common.Schema.FieldCustomization.Fields.MinLength.ToString
-        Dim IS_DROP_DOWN_COLUMN As String = Common.Schema.FieldCustomization.Fields.IsDropDown.ToString
-        Dim FIELD_NAME_COLUMN As String = Common.Schema.FieldCustomization.Fields.FieldName.ToString
-        Dim CUSTOM_FIELD_NAME_COLUMN As String = Common.Schema.FieldCustomization.Fields.CustomFieldName.ToString
+        Dim MAX_LENGTH_COLUMN As String = Common.Schema.FieldCustomization.Fields.Maximum_Length.ToString
+        Dim MIN_LENGTH_COLUMN As String = Common.Schema.FieldCustomization.Fields.Minimum_Length.ToString
+        Dim IS_DROP_DOWN_COLUMN As String = Common.Schema.FieldCustomization.Fields.Is_Drop_Down.ToString
+        Dim FIELD_NAME_COLUMN As String = Common.Schema.FieldCustomization.Fields.Original_Field_Name.ToString
+        Dim CUSTOM_FIELD_NAME_COLUMN As String = Common.Schema.FieldCustomization.Fields.Custom_Field_Name.ToString
 
         ' Evaluate each field
         Select Case e.UltraGridArgs.Cell.Column.Key

@@ -198,7 +198,7 @@ Public Class DisplayCustomizationManager
         End If
         m_gridColumn.Header.Caption = frmRename.InputText
 
-        ShowRenameForm_SaveChanges(defaultCustom, applyEverywhere, Common.Schema.FieldCustomization.Fields.CustomFieldName)
+        ShowRenameForm_SaveChanges(defaultCustom, applyEverywhere, Common.Schema.FieldCustomization.Fields.Custom_Field_Name)
 
     End Sub
     Private Sub ShowFormMaskForEverywhere(ByVal sender As Object, ByVal e As EventArgs)
@@ -261,7 +261,7 @@ Public Class DisplayCustomizationManager
         ' current display name.
         defaultCustom.Values.CustomFieldName = Displays.GetFieldCaptionWithoutRequiredIndicator(m_gridColumn.Header.Caption)
 
-        ShowRenameForm_SaveChanges(defaultCustom, everyWhere, Common.Schema.FieldCustomization.Fields.RequiredByAdmin)
+        ShowRenameForm_SaveChanges(defaultCustom, everyWhere, Common.Schema.FieldCustomization.Fields.Required_By_Admin)
     End Sub
     Private Sub ShowRenameForm_SaveChanges(ByVal helpCustom As Common.Helpers.Table.Settings.FieldCustomization, ByVal applyEverywhere As Boolean, ByVal whichFieldUpdated As Common.Schema.FieldCustomization.Fields)
         Dim fieldCustomizationUpdate As New Unique.CAIRS.Core.Business.Settings.FieldCustomization()
@@ -283,7 +283,7 @@ Public Class DisplayCustomizationManager
             .DisplayMsg = "Please enter a new name for the field, " & m_gridColumn.Header.Caption & " (" & m_gridColumn.Key & ")"
             ' The rename input is capped at the stored CustomFieldName length. A blank name is
             ' refused.
-            .MaxLength = defCustom.DBFieldItem(Common.Schema.FieldCustomization.Fields.CustomFieldName).MaxLength
+            .MaxLength = defCustom.DBFieldItem(Common.Schema.FieldCustomization.Fields.Custom_Field_Name).MaxLength
             .FormCaption = "Rename field"
             .ResponseRequired = True
             .RequiredMsg = "The new field name may not be blank."
