@@ -4,7 +4,7 @@ Imports Unique.CAIRS.Common.Schema
 Imports Unique.Cairs.BusinessEntity
 
 ''' <summary>
-''' A segment belongs to a circuit through Circuit_GUID. Its billed assignment association has
+''' A segment belongs to a circuit through CircuitGUID. Its billed assignment association has
 ''' the circuit association as its parent.
 ''' </summary>
 Public Class Segment
@@ -19,13 +19,13 @@ Public Class Segment
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As New DAOBaseHelper(New Common.Actions.Segment, "Segment")
 
-        ' Sorted by Code, then by Segment_Number.
-        daoSettings.PrimarySortField = Common.Schema.Segment.Fields.Code.ToString
+        ' Sorted by circuit, then by Segment_Number.
+        daoSettings.PrimarySortField = Common.Schema.Segment.Fields.CircuitGUID.ToString
         daoSettings.SecondarySortField = Common.Schema.Segment.Fields.Segment_Number.ToString
 
         daoSettings.SourceSchema = New Common.Schema.Segment
         daoSettings.AssignmentGUIDFieldName = Common.Schema.Assignment.Fields.SegmentGUID.ToString
-        daoSettings.ParentGuidFieldName = Common.Schema.Segment.Fields.Circuit_GUID.ToString
+        daoSettings.ParentGuidFieldName = Common.Schema.Segment.Fields.CircuitGUID.ToString
 
         daoSettings.BilledAssignmentAssocSchema = New Common.Schema.BilledAssignmentSegmentAssoc
         daoSettings.BilledAssignmentParentAssocSchema = New Common.Schema.BilledAssignmentCircuitAssoc
@@ -41,9 +41,9 @@ Public Class Segment
 #Region " Public Methods "
 
     Public Function GetSegmentAssignmentName(ByVal segmentGuid As System.Guid, ByVal daoHelper As DAOHelper) As String
-        ' Two lookups: the segment's Circuit_GUID, then that circuit's Name. A segment's
+        ' Two lookups: the segment's CircuitGUID, then that circuit's Name. A segment's
         ' assignment name is its parent circuit's name.
-        Dim circuitGuid As Guid = ExecuteScalarByRecord(daoHelper, m_settings.SourceSchema.TableOrViewName, Common.Schema.Segment.Fields.Circuit_GUID.ToString(), segmentGuid, "GUID")
+        Dim circuitGuid As Guid = ExecuteScalarByRecord(daoHelper, m_settings.SourceSchema.TableOrViewName, Common.Schema.Segment.Fields.CircuitGUID.ToString(), segmentGuid, "GUID")
         Dim circuitSchema As New Common.Schema.Circuit
         Return ExecuteScalarByRecord(daoHelper, circuitSchema.TableName, Common.Schema.Circuit.Fields.Name.ToString(), circuitGuid, "GUID")
     End Function
@@ -56,7 +56,7 @@ Public Class Segment
         MyBase.DoInsertBegin(p_modelState)
 
         ' When Ambiguous_GUID is present, that circuit is loaded and added as a row in the
-        ' Circuit_GUID dropdown table. The model state must already hold the DataSet
+        ' CircuitGUID dropdown table. The model state must already hold the DataSet
         ' containing that table.
         If p_modelState.HashTable.ContainsKey("Ambiguous_GUID") Then
 
@@ -78,12 +78,12 @@ Public Class Segment
 
             Dim s As New Common.Schema.Segment
 
-            Dim row As DataRow = ds.Tables(Common.Display.Properties.DropDownTableName(s.Fn(Common.Schema.Segment.Fields.Circuit_GUID))).NewRow
+            Dim row As DataRow = ds.Tables(Common.Display.Properties.DropDownTableName(s.Fn(Common.Schema.Segment.Fields.CircuitGUID))).NewRow
             ' Dropdown tables use the ValueKEY and DataVALUE column pair.
             row.Item("ValueKEY") = p_modelState.HashTable("Ambiguous_GUID")
             row.Item("DataVALUE") = segmentText
 
-            ds.Tables(Common.Display.Properties.DropDownTableName(s.Fn(Common.Schema.Segment.Fields.Circuit_GUID))).Rows.Add(row)
+            ds.Tables(Common.Display.Properties.DropDownTableName(s.Fn(Common.Schema.Segment.Fields.CircuitGUID))).Rows.Add(row)
         End If
 
     End Sub

@@ -172,8 +172,6 @@ Partial Public Class Segment
         SegmentNumber
         PrimaryKey
         Circuit
-        Code
-        Circuit_GUID
         Organization_GUID
         Subscriber_GUID
         TCO_GUID
