@@ -104,11 +104,11 @@ Public Class ConfigurationPackageItems
         Dim ds = CType(p_modelState.HashTable("DataSet"), DataSet)
 
         ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()).Caption = _costCaption & " Type"
-        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption = _costCaption & " Name"
+        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()).Caption = _costCaption & " Name"
 
         ' Captions come from enum names with underscores turned into spaces. For example,
         ' Subcost_Name becomes "Subcost Name".
-        ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()).Caption = Replace(Schema.EquipmentServiceMain.Fields.Subcost_Name.ToString(), "_", Space(1))
+        ds.Tables(0).Columns(Schema.View.ConfigurationPackageItemList.AdditionalFields.PartNameGUID.ToString()).Caption = Replace(Schema.EquipmentServiceMain.Fields.Subcost_Name.ToString(), "_", Space(1))
         ds.Tables(0).Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption = Replace(Schema.EquipmentServiceItem.Fields.Entity_Name.ToString(), "_", Space(1))
     End Sub
 
@@ -133,7 +133,7 @@ Public Class ConfigurationPackageItems
             GetDropdown_ForDataset(p_modelState, CType(p_modelState.HashTable("DataSet"), DataSet))
         Else
             Dim stEquipField As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.BillableCostTypeGUID.ToString()
-            Dim stItemField As String = Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()
+            Dim stItemField As String = Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()
             ' If both keys are present, the type key takes precedence, and a stock item list is
             ' built only when the type key is absent.
             If p_modelState.HashTable.Contains(stEquipField) Then
@@ -148,7 +148,7 @@ Public Class ConfigurationPackageItems
     End Sub
 
     Private Sub GetDropdown_ForBillableItem(ByVal p_modelState As Utilities.ModelState)
-        Dim stEntityGuid As String = Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()
+        Dim stEntityGuid As String = Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()
         Dim entityGuid As Guid = CType(p_modelState.HashTable(stEntityGuid), Guid)
 
         Dim schEquip As New Schema.EquipmentServiceMain()
@@ -285,9 +285,9 @@ Public Class ConfigurationPackageItems
         ' that step must run before the dropdowns are built. For example, a False flag gives
         ' "Equipment Name", which then titles the value column of one list and names the extra
         ' column of the other.
-        Dim stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).Caption
+        Dim stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()).Caption
         If stSubCostCaption = String.Empty Then
-            stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()).ColumnName
+            stSubCostCaption = dtMain.Columns(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString()).ColumnName
         End If
         ' Both tables end up keyed by ValueKEY. Here DataVALUE holds the service cost GUID and the
         ' main GUID is kept under the column name "Equipment Service Main GUID".
@@ -302,12 +302,12 @@ Public Class ConfigurationPackageItems
         dtServiceCost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID)).ColumnName = "DataVALUE"
         dtSubcost.Columns(schDropCost.Fn(Schema.View.PackageBillableCostDropdown.Fields.GUID)).ColumnName = stBillCaption
 
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtSubcost, Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString())
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtSubcost, Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString())
 
         ' Only the Billable_Cost list gets a "(none)" entry. The Billable_Cost_Guid list offers no
         ' blank choice.
         FillMissingDataValueField(dtServiceCost, "(none)")
-        GetDropdown_ForDataset_ApplyDropdown(ds, dtServiceCost, Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID.ToString())
+        GetDropdown_ForDataset_ApplyDropdown(ds, dtServiceCost, Schema.View.ConfigurationPackageItemList.AdditionalFields.PartNameGUID.ToString())
     End Sub
 
     Private Function GetDropdown_ForDataset_BillableCostGUID_BuildTable(ByVal p_modelState As Utilities.ModelState, ByVal ds As DataSet,
@@ -430,9 +430,9 @@ Public Class ConfigurationPackageItems
         ' The table name depends on exact string equality with this Fn result. The first table is
         ' named for Billable_Cost_Guid and the other for Billable_Cost.
         If fnFirstField = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Service_Cost_Name, False) Then
-            colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID, False)
-        Else
             colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID, False)
+        Else
+            colName = Schema.View.ConfigurationPackageItemList.AdditionalFields.PartNameGUID.ToString()
         End If
 
         Return helper.FillDataTable(cbData.BuildDbCommand(True), DropDowns.DropDownTableName(colName), True, False)
