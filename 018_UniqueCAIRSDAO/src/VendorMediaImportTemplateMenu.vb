@@ -91,9 +91,9 @@ Public Class VendorMediaImportTemplateRowFilterAlternateMapping
 
     Private Sub SetBillableCostTypeNameCaption(p_modelState As ModelState)
         Dim sch = New Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping
-        Dim billableCostTypeName As String = sch.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.BillableCostTypeName, False)
-        Dim serviceTypeName As String = sch.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.ServiceTypeName, False)
-        Dim partCategoryName As String = sch.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.PartCategoryName, False)
+        Dim billableCostTypeName As String = sch.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.EquipmentServiceTypeGUID, False)
+        Dim serviceTypeName As String = sch.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.EquipmentServiceMainGUID, False)
+        Dim partCategoryName As String = sch.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportTemplateRowFilterAlternateMapping.Fields.EquipmentServiceItemGUID, False)
         ' Only the first table is relabelled. A missing DataSet or column field ends in an
         ' exception, not a skipped caption.
         Dim ds = DirectCast(p_modelState.HashTable("DataSet"), DataSet)

@@ -148,9 +148,6 @@ Namespace Schema
              VendorMediaImportTemplateRowFilterGUID
              VendorMediaImportTemplateColumnGUID
              Mask
-             BillableCostTypeName
-             ServiceTypeName
-             PartCategoryName
          End Enum
      End Class
 End Namespace
