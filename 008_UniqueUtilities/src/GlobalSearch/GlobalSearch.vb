@@ -287,8 +287,6 @@ Public Class SearchCategoryDefinition
         Action
         View
         General_Task
-        Bill_To_Account
-        Ship_To_Account
         ClientOnlinePartnerOnline
         Release
         Glossary
@@ -322,12 +320,13 @@ Public Class SearchCategoryDefinition
     End Property
 
     ''' <summary>
-    ''' All, Menu, Action and View need no privilege check.
+    ''' All, Menu, Action and View, and the product's own documents (client online, release notes, glossary:
+    ''' the "cairs" categories with no action of their own), need no privilege check.
     ''' </summary>
     Public Shared ReadOnly Property IsPrivilegeIndependentCategoryKey(val As CategoryKey) As Boolean
         Get
             Select Case val
-                Case CategoryKey.All, CategoryKey.Menu, CategoryKey.Action, CategoryKey.View
+                Case CategoryKey.All, CategoryKey.Menu, CategoryKey.Action, CategoryKey.View, CategoryKey.ClientOnlinePartnerOnline, CategoryKey.Release, CategoryKey.Glossary
                     Return True
                 Case Else
                     Return False

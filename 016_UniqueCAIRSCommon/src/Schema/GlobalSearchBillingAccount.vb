@@ -53,12 +53,12 @@ Partial Public Class View
 
             With flds
                 .Add(acc.DBFieldItem(BillingAccount.Fields.GUID))
-                ' An Account_Type of 1 gives the Bill_To_Account category key. Every other value,
-                ' including NULL, gives Ship_To_Account.
+                ' An Account_Type of 1 gives the Official_Account category key. Every other value,
+                ' including NULL, gives Unofficial_Account.
                 .Add(DBField.CreateStringExpressionDBField(
                      String.Format("CASE {0} WHEN 1 THEN '{1}' ELSE '{2}' END", acc.Fn(BillingAccount.Fields.Account_Type),
-                     SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Bill_To_Account),
-                        SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Ship_To_Account)),
+                     SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Official_Account),
+                        SearchCategoryDefinition.FnCategoryKey(SearchCategoryDefinition.CategoryKey.Unofficial_Account)),
                      Fn(Fields.SolrCategory)))
                 .Add(acc.DBFieldItem(BillingAccount.Fields.BillingAddressGUID))
                 .Add(acc.DBFieldItem(BillingAccount.Fields.CategoryGUID))
