@@ -225,6 +225,8 @@ Public Class DBCreator
                 result &= v3.UpdateVersionTableAndConvertData(RunBeforeOption.AfterTableAndViewCreation, m_CmdLineManager.ProductList)
                 ' The last pass: only it writes the Version row (CAIRSDBDefaults), once every conversion above has run.
                 result &= v3.UpdateVersionTableAndConvertData(RunBeforeOption.AfterHistoryConverted, m_CmdLineManager.ProductList)
+                ' The startup data (switch connection keys, the default bill cycle plans), as 013 writes it after its repairs.
+                v3.CreateInitialStartupData()
 
             Catch ex As Exception
                 result &= vbCrLf & "** FAILED TO CONVERT DATA AND UPDATE THE VERSION NUMBER **" & vbCrLf & vbCrLf & ex.ToString

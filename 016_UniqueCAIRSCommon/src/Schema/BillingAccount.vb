@@ -109,10 +109,13 @@ Namespace Schema
             Norraren
             Unofficial = 0
             Official = 1
-            Phone = 7
-            prepaid
-            postpaid
-            City
+            ' The cycle plans are the official and the unofficial accounts' (the client's bill cycle menus):
+            ' 003's default plans are the prepaid (official, funded) and postpaid (unofficial) ones, the
+            ' dynamic billing settings read the official phone plan.
+            Phone = 1
+            prepaid = 1
+            postpaid = 0
+            City = 10
             Commercial
             Contract
             Enterprise
