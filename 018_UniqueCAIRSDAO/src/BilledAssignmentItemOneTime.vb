@@ -12,7 +12,7 @@ Imports Unique.Utilities
 
 ''' <summary>
 ''' Lists one-time charges from the EquipmentServiceAssignedList view for a billed account. It
-''' keeps only rows with IsMissionFunded false and sums them per entity, EDL, service month and
+''' keeps only rows with IsRecurring false and sums them per entity, EDL, service month and
 ''' line item.
 ''' </summary>
 Public Class BilledAssignmentItemOneTime
@@ -27,14 +27,14 @@ Public Class BilledAssignmentItemOneTime
   ''' <summary>
   ''' Runs on every construction, before the base constructor. Each call replaces the shared
   ''' m_actionClass, so all instances share the one created last. Parent rows are matched on
-  ''' BilledAccount.
+  ''' BilledHistoryGUID (the bill the screens pass as GUID).
   ''' </summary>
   Private Shared Function Settings() As DAOBaseHelper
     m_actionClass = New Global.Unique.CAIRS.Common.Actions.BilledAssignmentItemOneTime
     Dim retVal As New DAOBaseHelper(m_actionClass, "One time charge billed assignment items")
 
     Dim fieldList As New Unique.CAIRS.Common.Schema.View.EquipmentServiceAssignedList
-    retVal.ParentGuidFieldName = fieldList.Fn(EquipmentServiceAssignedList.Fields.BillingAccountGUID, False)
+    retVal.ParentGuidFieldName = fieldList.Fn(EquipmentServiceAssignedList.Fields.BilledHistoryGUID, False)
     retVal.PrimarySortField = fieldList.Fn(EquipmentServiceAssignedList.Fields.ServiceYearMonth, False)
     retVal.SecondarySortField = fieldList.Fn(EquipmentServiceAssignedList.Fields.Charge, False)
 
@@ -77,7 +77,7 @@ Public Class BilledAssignmentItemOneTime
     Dim fl As New EquipmentServiceAssignedList
     ' The recurring list filters the same view on true, so the two lists split the rows between
     ' them.
-    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsMissionFunded, False), "=", False, DbType.Boolean, "", SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsRecurring, False), "=", False, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
     Dim rawStatement As String
     Dim withStatement As String
@@ -177,7 +177,7 @@ Public Class BilledAssignmentItemOneTime
   End Sub
 
   ''' <summary>
-  ''' Detail rows for one item go through the base DoList with the same IsMissionFunded false
+  ''' Detail rows for one item go through the base DoList with the same IsRecurring false
   ''' filter the summary uses.
   ''' </summary>
   Private Sub Do_OneTimeBilledSummaryDetails(modState As ModelState)
@@ -195,7 +195,7 @@ Public Class BilledAssignmentItemOneTime
     'We need to use the EquipmentServiceAssignedList schema get all of the billing info.  The "ParentBillingAccount" property
     ' in the PerDiemList schema is pointing at the entity itself, so our search
     Dim fl As New EquipmentServiceAssignedList
-    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsMissionFunded, False), "=", False, DbType.Boolean, "", SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsRecurring, False), "=", False, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
     'Lets get our results
     DoList(modState, ListDetails, Not modState.HashTable.ContainsKey("GUID")) 'Don't filter by guid if it doesn't exist

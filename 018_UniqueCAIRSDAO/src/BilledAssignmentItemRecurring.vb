@@ -12,7 +12,7 @@ Imports Unique.Utilities
 
 ''' <summary>
 ''' Lists recurring charges from the EquipmentServiceAssignedList view for a billed account. It
-''' keeps only rows with IsMissionFunded true and sums them per entity, EDL, service month and
+''' keeps only rows with IsRecurring true and sums them per entity, EDL, service month and
 ''' line item.
 ''' </summary>
 Public Class BilledAssignmentItemRecurring
@@ -27,14 +27,14 @@ Public Class BilledAssignmentItemRecurring
   ''' <summary>
   ''' Runs on every construction, before the base constructor. Each call replaces the shared
   ''' m_actionClass, so all instances share the one created last. Parent rows are matched on
-  ''' BilledAccount.
+  ''' BilledHistoryGUID (the bill the screens pass as GUID).
   ''' </summary>
   Private Shared Function Settings() As DAOBaseHelper
     m_actionClass = New Global.Unique.CAIRS.Common.Actions.BilledAssignmentItemRecurring
     Dim retVal As New DAOBaseHelper(m_actionClass, "Recurring cost billed assignment items")
 
     Dim fieldList As New Unique.CAIRS.Common.Schema.View.EquipmentServiceAssignedList
-    retVal.ParentGuidFieldName = fieldList.Fn(EquipmentServiceAssignedList.Fields.BillingAccountGUID, False)
+    retVal.ParentGuidFieldName = fieldList.Fn(EquipmentServiceAssignedList.Fields.BilledHistoryGUID, False)
     retVal.PrimarySortField = fieldList.Fn(EquipmentServiceAssignedList.Fields.ServiceYearMonth, False)
     retVal.SecondarySortField = fieldList.Fn(EquipmentServiceAssignedList.Fields.Charge, False)
 
@@ -76,7 +76,7 @@ Public Class BilledAssignmentItemRecurring
     Dim fl As New EquipmentServiceAssignedList
     ' The one-time list filters the same view on false, so the two lists split the rows between
     ' them.
-    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsMissionFunded, False), "=", True, DbType.Boolean, "", SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsRecurring, False), "=", True, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
     Dim rawStatement As String
     Dim withStatement As String
@@ -176,7 +176,7 @@ Public Class BilledAssignmentItemRecurring
   End Sub
 
   ''' <summary>
-  ''' Detail rows for one item go through the base DoList with the same IsMissionFunded true
+  ''' Detail rows for one item go through the base DoList with the same IsRecurring true
   ''' filter the summary uses.
   ''' </summary>
   Private Sub Do_RecurringBilledSummaryDetails(modState As ModelState)
@@ -194,7 +194,7 @@ Public Class BilledAssignmentItemRecurring
     'We need to use the EquipmentServiceAssignedList schema get all of the billing info.  The "ParentBillingAccount" property
     ' in the PerDiemList schema is pointing at the entity itself, so our search
     Dim fl As New EquipmentServiceAssignedList
-    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsMissionFunded, False), "=", True, DbType.Boolean, "", SimpleSqlFunctionType.None))
+    searchGroup.AddItemToSearch(New Item(fl.Fn(EquipmentServiceAssignedList.Fields.IsRecurring, False), "=", True, DbType.Boolean, "", SimpleSqlFunctionType.None))
 
     'Lets get our results
     DoList(modState, ListDetails, Not modState.HashTable.ContainsKey("GUID")) 'Don't filter by guid if it doesn't exist
