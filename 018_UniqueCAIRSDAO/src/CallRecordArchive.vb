@@ -79,7 +79,7 @@ Public Class CallRecordArchive
         Dim callRecord As New Schema.CallRecordArchive
 
         Dim fldcallDate As String = Schema.View.CallRecordList.Fields.[Call_Date].ToString
-        Dim fldcallType As String = Schema.View.CallRecordList.Fields.[CallReasonGuid].ToString
+        Dim fldcallType As String = Schema.View.CallRecordList.Fields.[Call_Type].ToString
         '----
         Dim DAO As New DAOHelper(Nothing, Nothing, Nothing)
         Dim builder As New DAOHelper.DAOCommandBuilder(DAO)
