@@ -340,6 +340,14 @@ CREATE OR REPLACE VIEW sys.database_files AS
          (pg_database_size(current_database()) / 8192)::integer AS size, 0 AS type, 'ROWS'::citext AS type_desc, 128 AS growth, false AS is_percent_growth, -1 AS max_size
   UNION ALL
   SELECT file_id, data_space_id, name, physical_name, size, 0, 'ROWS'::citext, growth, is_percent_growth, -1 FROM sys.tds_files;
+-- the missing-index DMVs: the stand-in's planner keeps no missing-index statistics, so they are empty
+CREATE OR REPLACE VIEW sys.dm_db_missing_index_details AS
+  SELECT 0 AS index_handle, 0 AS database_id, 0 AS object_id, ''::citext AS equality_columns, ''::citext AS inequality_columns,
+         ''::citext AS included_columns, ''::citext AS statement WHERE false;
+CREATE OR REPLACE VIEW sys.dm_db_missing_index_groups AS SELECT 0 AS index_group_handle, 0 AS index_handle WHERE false;
+CREATE OR REPLACE VIEW sys.dm_db_missing_index_group_stats AS
+  SELECT 0 AS group_handle, 0::bigint AS unique_compiles, 0::bigint AS user_seeks, 0::bigint AS user_scans, NULL::timestamp AS last_user_seek,
+         NULL::timestamp AS last_user_scan, 0::float8 AS avg_total_user_cost, 0::float8 AS avg_user_impact WHERE false;
 CREATE OR REPLACE VIEW sys.computed_columns AS
   SELECT a.attrelid::integer AS object_id, sys.tds_name(a.attname) AS name, a.attnum::integer AS column_id,
          pg_get_expr(d.adbin, d.adrelid)::citext AS definition, true AS is_persisted
