@@ -58,7 +58,7 @@ Public Class FinancialSummaryReport
             Dim acctGUID As String = sGroup.Items(0).ParameterValue.ToString
             Dim fy As String = sGroup.Items(1).ParameterValue.ToString
             Dim dsFinSum As New DataSet
-            Dim acctCmd As DbCommand = GetFinancialSummary_Command(pHelper, fy, acctGUID)
+            Dim acctCmd As DbCommand = GetFinancialSummary_Command(pHelper, acctGUID, fy)
             dsFinSum = pHelper.DB.ExecuteDataSet(acctCmd)
             ' Named so consumers of the "DataSet" entry can find the summary table by name.
             dsFinSum.Tables(0).TableName = "FinancialSummary"

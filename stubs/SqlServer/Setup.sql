@@ -72,6 +72,13 @@ DO $$ BEGIN
     CREATE OPERATOR + (LEFTARG = citext, RIGHTARG = citext, FUNCTION = sys.tds_concat);
   END IF;
 END $$;
+-- a string compared with an int (a parameter typed int by an int column it met first): SQL Server converts the string
+CREATE OR REPLACE FUNCTION sys.tds_str_int_eq(citext, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1::text::integer = $2';
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '=' AND oprleft = 'citext'::regtype AND oprright = 'integer'::regtype) THEN
+    CREATE OPERATOR = (LEFTARG = citext, RIGHTARG = integer, FUNCTION = sys.tds_str_int_eq);
+  END IF;
+END $$;
 -- a uniqueidentifier compared with a string: SQL Server converts the string
 DO $$ BEGIN
   IF NOT EXISTS (SELECT 1 FROM pg_cast WHERE castsource = 'citext'::regtype AND casttarget = 'uuid'::regtype) THEN
