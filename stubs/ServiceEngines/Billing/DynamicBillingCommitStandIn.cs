@@ -3,28 +3,9 @@
 // Why it stays: the commit is part of the dynamic billing engine (DynamicBillingStandIns.cs), which no
 // part holds and the repository does not describe: only BillingPeriodRun.Commit_Date tells of it, not
 // what a commit changes. No client or metadata sends its key. The first step throws, so nothing is
-// committed.
+// committed. (Its models BillingData and BillingSettingsModel are 021's Framework/Billing/Dynamic/Model.)
 using System;
 using Unique.Utilities;
-
-namespace Unique.Framework.Billing.Dynamic.Model
-{
-    /// <summary>
-    /// Stand-in model of the dynamic billing settings; no loader fills it in this build.
-    /// </summary>
-    public class BillingSettingsModel
-    {
-    }
-
-    /// <summary>
-    /// Stand-in model of one billing period's data; it keeps the run and settings it is given.
-    /// </summary>
-    public class BillingData
-    {
-        public Unique.DTO.Table.BillingPeriodRun.DTOBasic Run { get; set; }
-        public BillingSettingsModel Settings { get; set; }
-    }
-}
 
 namespace Unique.Framework.Billing.Dynamic.Execution
 {

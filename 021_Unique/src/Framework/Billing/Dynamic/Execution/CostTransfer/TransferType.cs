@@ -1,5 +1,4 @@
 using Unique.Framework.Billing.Dynamic.Model;
-using Unique.Framework.Billing.Dynamic.Model.BillingData;
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.SqlHelper;
 using Unique.Framework.Billing.Dynamic.Execution.Refund;
