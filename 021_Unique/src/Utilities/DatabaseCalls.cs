@@ -1,4 +1,9 @@
+using System;
 using System.Collections.Generic;
+using System.Data;
+using System.Data.SqlClient;
+using System.Linq;
+using System.Reflection;
 using Unique.Lib.Model.Display;
 using Unique.Lib.NPoco;
 using Unique.Meta.Setting;
@@ -80,6 +85,42 @@ namespace Unique.Utilities
             using (var cmd = query.BuildDbCommand(true))
             {
                 return cnx.ExecutionManager.ExecuteNonQuery(cmd);
+            }
+        }
+
+        /// <summary>
+        /// Writes the records into the table in one bulk copy: each property that names a column
+        /// (Column) goes to that column; a null goes in as NULL. No list or an empty one writes
+        /// nothing.
+        /// </summary>
+        public static void BulkCopyInsert<T>(List<T> records, string tableName)
+        {
+            if (records == null || records.Count == 0) return;
+            var columns = typeof(T).GetProperties()
+                .Select(p => new { Property = p, Column = p.GetCustomAttribute<ColumnAttribute>(true) })
+                .Where(c => c.Column != null)
+                .ToList();
+            var table = new DataTable(tableName);
+            foreach (var column in columns)
+            {
+                table.Columns.Add(column.Column.Name ?? column.Property.Name, Nullable.GetUnderlyingType(column.Property.PropertyType) ?? column.Property.PropertyType);
+            }
+            foreach (T record in records)
+            {
+                table.Rows.Add(columns.Select(c => c.Property.GetValue(record) ?? DBNull.Value).ToArray());
+            }
+            using (CairsSqlServerDB db = new CairsSqlServerDB())
+            using (var connection = new SqlConnection(db.ConnectionString))
+            {
+                connection.Open();
+                using (var bulk = new SqlBulkCopy(connection) { DestinationTableName = tableName, BulkCopyTimeout = db.CommandTimeout })
+                {
+                    foreach (DataColumn column in table.Columns)
+                    {
+                        bulk.ColumnMappings.Add(column.ColumnName, column.ColumnName);
+                    }
+                    bulk.WriteToServer(table);
+                }
             }
         }
 

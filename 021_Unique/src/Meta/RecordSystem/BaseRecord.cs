@@ -1,4 +1,7 @@
 using System;
+using System.Collections.Generic;
+using Unique.Meta.Cache;
+using Unique.Meta.DBSchema;
 
 namespace Unique.Meta.RecordSystem
 {
@@ -46,6 +49,45 @@ namespace Unique.Meta.RecordSystem
         public static Unique.Meta.Report.ReportBuilder GetReportBuilder(Unique.Meta.Package.MenuData menuData, Unique.Framework.Security.Model.UserPrivileges userPrivs)
         {
             return new Unique.Meta.Report.ReportBuilder(Unique.Meta.Report.Generator.ResolveReport(null, menuData.ReportKey), menuData.SearchGroup);
+        }
+
+        /// <summary>
+        /// Adds the fields of the schema, by name (in any case), to the fields kept by schema key,
+        /// unless the schema's are there already.
+        /// </summary>
+        public static void AddFieldCaptions(string schemaKey, Dictionary<string, Dictionary<string, FieldDefinition>> fields)
+        {
+            if (fields.ContainsKey(schemaKey))
+            {
+                return;
+            }
+            var byName = new Dictionary<string, FieldDefinition>(StringComparer.OrdinalIgnoreCase);
+            foreach (FieldDefinition field in MetadataCache.Instance.FetchSchemaFromCache(schemaKey).FieldList)
+            {
+                byName[field.Name] = field;
+            }
+            fields[schemaKey] = byName;
+        }
+
+        /// <summary>
+        /// The definition of the schema's field, from the fields kept by schema key (added first
+        /// when missing).
+        /// </summary>
+        public static FieldDefinition GetFieldInfo(string fieldName, string schemaKey, Dictionary<string, Dictionary<string, FieldDefinition>> fields)
+        {
+            AddFieldCaptions(schemaKey, fields);
+            return fields[schemaKey][fieldName];
+        }
+
+        /// <summary>
+        /// Fills a history detail of a saved edit with the field's caption and the stored values
+        /// (the keys) after and before the edit.
+        /// </summary>
+        public static void UpdateChangeValues(RecordChange change, Unique.DTO.Table.SystemDataChangeDetail.DTOBasic detail, Dictionary<string, Dictionary<string, FieldDefinition>> fields)
+        {
+            detail.Caption = GetFieldInfo(change.FieldName, change.SchemaKey, fields).Caption;
+            detail.RawValue = change.Values.NewKey;
+            detail.OriginalRawValueBeforeUpdate = change.Values.OldKey;
         }
     }
 }

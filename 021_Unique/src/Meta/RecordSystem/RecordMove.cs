@@ -225,6 +225,31 @@ namespace Unique.Meta.RecordSystem
         }
 
         /// <summary>
+        /// Queues a saved edit of a field that the switch sync needs (see
+        /// GetChangeDetailForSyncFieldQuery); nothing for any other field.
+        /// </summary>
+        public static void AddChangeDetailForSyncField(string recordGuid, string schemaKey, Guid dataChangeGuid, string fieldName)
+        {
+            DatabaseCalls.ExecuteQuery(GetChangeDetailForSyncFieldQuery(recordGuid, schemaKey, dataChangeGuid, fieldName));
+        }
+
+        /// <summary>
+        /// The query that marks the record's data change Ready_to_Sync when the table's switch sync
+        /// needs the field edited (its schema's SyncInfo.FieldsNeededBySync); an empty query for a
+        /// field the sync does not need.
+        /// </summary>
+        public static Sql GetChangeDetailForSyncFieldQuery(string recordGuid, string schemaKey, Guid dataChangeGuid, string fieldName)
+        {
+            RootDefinition schema = Unique.Meta.Cache.MetadataCache.Instance.FetchSchemaFromCache(schemaKey);
+            if (schema == null || !schema.SyncInfo.FieldsNeededBySync.Contains(fieldName, StringComparer.OrdinalIgnoreCase))
+            {
+                return Sql.Builder.Append("");
+            }
+            return Sql.Builder.Append("UPDATE SystemDataChange SET ChangeStatus = @0 WHERE GUID = @1 AND SystemRecordReferenceGUID = @2",
+                (byte)Unique.DTO.Table.SystemDataChange.ChangeStatus.Ready_to_Sync, dataChangeGuid, Guid.Parse(recordGuid));
+        }
+
+        /// <summary>
         /// One DeleteRefItem row as MoveRecords reads it.
         /// </summary>
         public class PlanItem

@@ -10,3 +10,5 @@ namespace Unique.Meta.DataAccessObjects { }
 namespace Unique.Meta.Enums { }
 // Meta/RecordSystem/BulkRecordDelete.cs:
 namespace Unique.CoreBase.Root.BusLogicInterface { }
+// Meta/RecordSystem/RecordSystem.cs:
+namespace Unique.Meta.Schema.Model { }

@@ -26,6 +26,12 @@ namespace Unique.Framework.Security.Model
 
         public Guid UserGUID { get; set; }
         public string UserName { get; set; }
+
+        /// <summary>
+        /// The user who works in this user's name, when one does: the record history
+        /// (SystemDataChange.UserGUID) names that user instead of UserGUID. Null otherwise.
+        /// </summary>
+        public Guid? ImpersonatorGuid { get; set; }
         public string FirstName { get; set; }
         public string LastName { get; set; }
         public string EmailAddress { get; set; }
