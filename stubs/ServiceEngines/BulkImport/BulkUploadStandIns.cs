@@ -2,9 +2,10 @@
 // upload/save managers that turn uploaded rows (001 BulkImportFileUploadHelper's BulkUploadData)
 // and edited bulk import records into records of each import type, the builder that creates the
 // real records from them and the approval of their switch sync.
-// Why they stay: the builders of the eight import kinds go through engines no part holds (021's left-out
-// Framework/BulkImport/RecordType has only the Cisco save manager, whose bases are absent), and the
-// approval feeds the switch syncs (device conversations); writing them would outgrow their callers.
+// Why they stay: the builders of the eight import kinds go through engines no part holds (021's
+// Framework/BulkImport/RecordType has only the Cisco phone save manager, built on its bases there; the
+// other kinds' managers and the project-change update are described nowhere), and the approval feeds
+// the switch syncs (device conversations); writing them would outgrow their callers.
 // They do no work.
 using Unique.Framework.Security.Model;
 using Unique.Utilities;
