@@ -19,7 +19,7 @@ namespace Unique.Framework.BulkImport.RecordType
     /// </summary>
     abstract class BulkUploadSaveManagerBySwitch<TDTO, TSchema>
         where TDTO : class, IDTOBase, Unique.DTO.IDTOBulkImportPhone, new()
-        where TSchema : new()
+        where TSchema : Unique.CAIRS.Common.Schema.Interfaces.IBulkImportRecordBase, new()
     {
         protected static readonly TSchema Sch = new TSchema();
         protected static readonly TSchema SchBase = Sch;
@@ -116,9 +116,9 @@ namespace Unique.Framework.BulkImport.RecordType
         /// </summary>
         protected static void AddStandardPendingRecordSearch(BulkUploadData data, ArgsBaseQueryInfo a)
         {
-            a.SearchGroup.Items.Add(new Unique.Utilities.Search.Item("BulkImportProjectGUID", "=", data.Project.GUID, System.Data.DbType.Guid));
-            a.SearchGroup.Items.Add(new Unique.Utilities.Search.Item("ImportStatus", "<>", (byte)ImportStatus.Completed, System.Data.DbType.Byte));
-            a.SearchGroup.Items.Add(new Unique.Utilities.Search.Item("ImportStatus", "<>", (byte)BulkImportStatusEnum.Error, System.Data.DbType.Byte));
+            a.SearchGroup.Items.Add(new Unique.Utilities.Search.Item(SchBase.FnBulkImportProjectGUID(), "=", data.Project.GUID, System.Data.DbType.Guid));
+            a.SearchGroup.Items.Add(new Unique.Utilities.Search.Item(SchBase.FnImportStatus(), "<>", (byte)ImportStatus.Completed, System.Data.DbType.Byte));
+            a.SearchGroup.Items.Add(new Unique.Utilities.Search.Item(SchBase.FnImportStatus(), "<>", (byte)BulkImportStatusEnum.Error, System.Data.DbType.Byte));
         }
     }
 }
