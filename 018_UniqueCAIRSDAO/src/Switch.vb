@@ -290,15 +290,13 @@ Public Class Switch
             {sgsDS.Tables(0).Columns(Schema.SwitchGlobalSetting.Fields.SettingGUID.ToString)}
         Dim ssdDS As DataSet = ListDefinitionsByType(DTO.Table.SwitchSettingDefinition.SettingType.Global, switchType)
         For Each ssddr As DataRow In ssdDS.Tables(0).Rows
-            If sgsDS.Tables(0).Rows.Find(CType(ssddr.Item(Schema.SwitchSettingDefinition.Fields.SwitchSettingDefinitionGuid.ToString), Guid)) Is Nothing Then
+            If sgsDS.Tables(0).Rows.Find(CType(ssddr.Item(Schema.SwitchSettingDefinition.Fields.GUID.ToString), Guid)) Is Nothing Then
                 Dim newRow As DataRow = sgsDS.Tables(0).NewRow
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.SettingGUID.ToString) = _
-                            ssddr.Item(Schema.SwitchSettingDefinition.Fields.SwitchSettingDefinitionGuid.ToString)
+                            ssddr.Item(Schema.SwitchSettingDefinition.Fields.GUID.ToString)
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.SwitchGuid.ToString) = switchGuid
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.Setting_Type.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global
-                newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSoftwareName.ToString) = ""
-                newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSoftwareVersion.ToString) = ""
-                newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSettingType.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global
+                newRow.Item(Schema.View.SwitchGlobalSettingsDetailed.Fields.Setting_Type.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.Global
 
                 'Take the default initial value from the setting definition's description
                 newRow.Item(Schema.SwitchGlobalSetting.Fields.Initial_Value.ToString) = GetDefaultInitialValue(ssddr.Item(Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)

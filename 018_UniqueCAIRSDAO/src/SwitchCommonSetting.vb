@@ -68,9 +68,9 @@ Public Class SwitchCommonSetting
                     Dim newRow = ds.Tables(0).NewRow
                     newRow.Item(Common.Schema.SwitchCommonSetting.Fields.SettingGUID.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString)
                     newRow.Item(Common.Schema.SwitchCommonSetting.Fields.Setting_Type.ToString) = DTO.Table.SwitchSettingDefinition.SettingType.COMMON
-                    newRow.Item(SwitchCommonSettingsDetailed.Fields.Name.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Name.ToString)
-                    newRow.Item(SwitchCommonSettingsDetailed.Fields.ScreenID.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.ScreenID.ToString)
-                    newRow.Item(SwitchCommonSettingsDetailed.Fields.Category.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString)
+                    newRow.Item(SwitchCommonSettingsDetailed.Fields.Setting_Name.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Name.ToString)
+                    newRow.Item(SwitchCommonSettingsDetailed.Fields.Setting_Category.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Category.ToString)
+                    newRow.Item(SwitchCommonSettingsDetailed.Fields.Setting_Type.ToString) = definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Type.ToString)
                     ' The default comes from the definition description. For example,
                     ' "Default:5!" gives "5".
                     newRow.Item(Common.Schema.SwitchCommonSetting.Fields.Initial_Value.ToString) = GetDefaultInitialValue(definitionRow.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)

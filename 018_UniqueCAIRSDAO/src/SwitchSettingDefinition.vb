@@ -22,8 +22,8 @@ Public Class SwitchSettingDefinition
 
     Private Shared Function Settings() As DAOBase.DAOBaseHelper
         Dim baseHelper As New DAOBase.DAOBaseHelper("SwitchSettingDefinition", DAOBase.DAOBaseHelper.Options.None)
-        baseHelper.PrimarySortField = Common.Schema.SwitchSettingDefinition.Fields.Name.ToString
-        baseHelper.SecondarySortField = Common.Schema.SwitchSettingDefinition.Fields.ScreenID.ToString
+        baseHelper.PrimarySortField = Common.Schema.SwitchSettingDefinition.Fields.Setting_Name.ToString
+        baseHelper.SecondarySortField = Common.Schema.SwitchSettingDefinition.Fields.Setting_Category.ToString
         baseHelper.SourceSchema = New Common.Schema.SwitchSettingDefinition
         baseHelper.Actions.SelectKey = "SwitchSettingDefinition.SELECT"
         baseHelper.Actions.InsertKey = "SwitchSettingDefinition.INSERT"
@@ -53,7 +53,7 @@ Public Class SwitchSettingDefinition
     ''' </summary>
     Private Sub Do_ListDefinitionsByType(ByVal p_modelState As Utilities.ModelState)
         Dim definitionTypeSearchGroup As New Group(SearchOperator.And)
-        definitionTypeSearchGroup.AddItemToSearch(New Item(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString, "=", p_modelState.HashTable.Item("SwitchSettingType"), DbType.Int32))
+        definitionTypeSearchGroup.AddItemToSearch(New Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Type.ToString, "=", p_modelState.HashTable.Item("SwitchSettingType"), DbType.Int32))
         Dim retDatSet As DataSet = MyBase.DoList_WithSearch(p_modelState, definitionTypeSearchGroup)
 
         Dim SwitchType As Integer = CInt(p_modelState.HashTable.Item("SwitchType"))
@@ -63,8 +63,8 @@ Public Class SwitchSettingDefinition
             ' The loop runs from the last row, so a row that Delete removes outright cannot
             ' shift rows not yet visited.
             Dim filterHasMatch As Boolean
-            If Not retDatSet.Tables(0).Rows(i).Item(Common.Schema.SwitchSettingDefinition.Fields.SwitchType.ToString) Is DBNull.Value AndAlso CType(retDatSet.Tables(0).Rows(i).Item(Common.Schema.SwitchSettingDefinition.Fields.SwitchType.ToString), Integer) <> 0 Then
-                filterHasMatch = CType(retDatSet.Tables(0).Rows(i).Item(Common.Schema.SwitchSettingDefinition.Fields.SwitchType.ToString), Integer) = SwitchType
+            If Not retDatSet.Tables(0).Rows(i).Item(Common.Schema.SwitchSettingDefinition.Fields.Switch_Type.ToString) Is DBNull.Value AndAlso CType(retDatSet.Tables(0).Rows(i).Item(Common.Schema.SwitchSettingDefinition.Fields.Switch_Type.ToString), Integer) <> 0 Then
+                filterHasMatch = CType(retDatSet.Tables(0).Rows(i).Item(Common.Schema.SwitchSettingDefinition.Fields.Switch_Type.ToString), Integer) = SwitchType
             Else
                 filterHasMatch = True
             End If
@@ -143,23 +143,23 @@ Public Class SwitchSettingDefinition
     Public Function UpdateCommonSetting(ByVal ds_SwitchSettingDefinition As DataSet) As DataSet
         Dim dt_CommonSetting As DataTable = ds_SwitchSettingDefinition.Tables(0)
         ' Select all COMMON setting from the returned definition dataset
-        Dim gs_rows() As DataRow = dt_CommonSetting.Select(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString & " = 2")
+        Dim gs_rows() As DataRow = dt_CommonSetting.Select(Common.Schema.SwitchSettingDefinition.Fields.Setting_Type.ToString & " = 2")
         ' Create a DataTable as result for SwitchCommonSetting
         Dim dt_CommonSettingsDetailed As DataTable = New DataTable
         dt_CommonSettingsDetailed = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Common.Schema.View.SwitchCommonSettingsDetailed, False, False)
 
         For Each row As DataRow In gs_rows
             Dim resultRow = dt_CommonSettingsDetailed.NewRow
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Name.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Name.ToString).ToString
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.ScreenID.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.ScreenID.ToString).ToString
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.SwitchSettingDefinitionGuid.ToString) = New System.Guid(row.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString).ToString)
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Category.ToString) = CType(row.Item(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString).ToString, Integer)
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Setting_Name.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Name.ToString).ToString
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Setting_Category.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Category.ToString).ToString
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.SettingGUID.ToString) = New System.Guid(row.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString).ToString)
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Setting_Type.ToString) = CType(row.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Type.ToString).ToString, Integer)
             resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Description.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.ManagementPrivilegeDesc.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.ManagementPrivilegeDesc.ToString).ToString
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Value96NExt.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Value96NExt.ToString).ToString
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Help.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Help.ToString).ToString
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Data_Type.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Data_Type.ToString).ToString
 
             ' Starts from the default embedded in the description.
-            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.InitialValue.ToString) = GetDefaultInitialValue(row.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
+            resultRow.Item(Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Initial_Value.ToString) = GetDefaultInitialValue(row.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
             dt_CommonSettingsDetailed.Rows.Add(resultRow)
         Next
 
@@ -178,7 +178,7 @@ Public Class SwitchSettingDefinition
     Public Function UpdateGlobalSetting(ByVal ds_SwitchSettingDefinition As DataSet) As DataSet
         Dim dt_GlobalSetting As DataTable = ds_SwitchSettingDefinition.Tables(0)
         ' Select all GLOBAL setting from the returned definition dataset
-        Dim gs_rows() As DataRow = dt_GlobalSetting.Select(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString & " = 1")
+        Dim gs_rows() As DataRow = dt_GlobalSetting.Select(Common.Schema.SwitchSettingDefinition.Fields.Setting_Type.ToString & " = 1")
         ' Create a DataTable as result for SwitchGlobalSetting
         Dim dt_GlobalSettingsDetailed As DataTable = New DataTable
         dt_GlobalSettingsDetailed = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Common.Schema.View.SwitchGlobalSettingsDetailed, False, False)
@@ -189,7 +189,7 @@ Public Class SwitchSettingDefinition
         ds_Switch = sw.GetAllSwitches
 
         For Each row As DataRow In gs_rows
-            Dim versionObject As Object = row.Item(Common.Schema.SwitchSettingDefinition.Fields.SwitchType.ToString)
+            Dim versionObject As Object = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Switch_Type.ToString)
 
             Dim dr_s() As DataRow
             If versionObject Is DBNull.Value Then
@@ -206,15 +206,15 @@ Public Class SwitchSettingDefinition
             If dr_s.Length > 0 Then
                 For Each row2 As DataRow In dr_s
                     Dim resultRow = dt_GlobalSettingsDetailed.NewRow
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Name.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Name.ToString).ToString
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.ScreenID.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.ScreenID.ToString).ToString
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchSettingDefinitionGuid.ToString) = New System.Guid(row.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString).ToString)
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Category.ToString) = CType(row.Item(Common.Schema.SwitchSettingDefinition.Fields.SettingType.ToString).ToString, Integer)
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Setting_Name.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Name.ToString).ToString
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Setting_Category.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Category.ToString).ToString
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.SettingGUID.ToString) = New System.Guid(row.Item(Common.Schema.SwitchSettingDefinition.Fields.GUID.ToString).ToString)
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Setting_Type.ToString) = CType(row.Item(Common.Schema.SwitchSettingDefinition.Fields.Setting_Type.ToString).ToString, Integer)
                     resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.SwitchGuid.ToString) = New System.Guid(row2.Item(Common.Schema.Switch.Fields.GUID.ToString).ToString)
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.NewValue.ToString) = GetDefaultInitialValue(row.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Initial_Value.ToString) = GetDefaultInitialValue(row.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString)
                     resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Description.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Description.ToString).ToString
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.ManagementPrivilegeDesc.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.ManagementPrivilegeDesc.ToString).ToString
-                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Value96NExt.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Value96NExt.ToString).ToString
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Help.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Help.ToString).ToString
+                    resultRow.Item(Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Data_Type.ToString) = row.Item(Common.Schema.SwitchSettingDefinition.Fields.Data_Type.ToString).ToString
                     dt_GlobalSettingsDetailed.Rows.Add(resultRow)
                 Next
             End If

@@ -181,13 +181,6 @@ Partial Public Class SwitchSettingDefinition
         Data_Type
         Description
         Help
-        Name
-        ScreenID
-        SettingType
-        SwitchType
-        ManagementPrivilegeDesc
-        Value96NExt
-        SwitchSettingDefinitionGuid
     End Enum
 End Class
 End Namespace
