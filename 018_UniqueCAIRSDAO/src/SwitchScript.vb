@@ -786,7 +786,7 @@ Public Class SwitchScript
     ''' </summary>
     Private Sub Do_GetScriptsForExport(modState As Utilities.ModelState)
         Dim searchGroup As New Utilities.Search.Group()
-        searchGroup.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchScriptMain.Fields.SwitchTypeID.ToString(), _
+        searchGroup.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchScriptMain.Fields.SwitchType.ToString(), _
                                                               "=", _
                                                               modState.HashTable("SwitchType"), DbType.Int32))
         Dim listDs As DataSet = MyBase.DoList_WithSearch(modState, searchGroup, CType(Nothing, Utilities.Search.Group))

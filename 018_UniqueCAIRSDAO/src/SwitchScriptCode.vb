@@ -41,8 +41,8 @@ Public Class SwitchScriptCode : Inherits DAOBase
     End If
     Dim sGroup As New Group(Search.SearchOperator.Or)
     For Each row As DataRow In scriptDT.Rows
-      sGroup.AddItemToSearch(New Item(CType(Common.Schema.SwitchScriptCode.Fields.UID, Common.Schema.SwitchScriptCode.Fields).ToString, "=",
-                               row.Item(CType(Common.Schema.SwitchScriptMain.Fields.UID, Common.Schema.SwitchScriptMain.Fields).ToString), DbType.Guid))
+      sGroup.AddItemToSearch(New Item(CType(Common.Schema.SwitchScriptCode.Fields.ScriptGUID, Common.Schema.SwitchScriptCode.Fields).ToString, "=",
+                               row.Item(CType(Common.Schema.SwitchScriptMain.Fields.GUID, Common.Schema.SwitchScriptMain.Fields).ToString), DbType.Guid))
     Next
 
     Dim ds As DataSet = MyBase.DoList_WithSearch(modState, sGroup)
