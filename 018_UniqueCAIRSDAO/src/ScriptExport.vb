@@ -54,18 +54,18 @@ Public Class ScriptExport
         tmpSchema = New Common.Schema.SwitchScriptMain()
 
         'get the search item to be used.
-        Dim tmpSearchItem As Search.Item = New Search.Item(tmpSchema.Fn(Common.Schema.SwitchScriptMain.Fields.GUID), "=", p_modelState.HashTable("GUID"))
+        Dim tmpSearchItem As Search.Item = New Search.Item(tmpSchema.Fn(Common.Schema.SwitchScriptMain.Fields.GUID), "=", p_modelState.HashTable("GUID"), DbType.Guid)
         'get the record back.
         DoSelectWithoutDisplay(p_modelState, tmpSchema.TableName, tmpSearchItem, True, Nothing, 0, "*")
 
         ' Code and parameter rows are matched on their own GUID field against the same script GUID
         ' as the main record.
         tmpSchemaScriptCode = New Common.Schema.SwitchScriptCode()
-        DoSelectWithoutDisplay(p_modelState, tmpSchemaScriptCode.TableName, New Search.Item(tmpSchemaScriptCode.Fn(Common.Schema.SwitchScriptCode.Fields.GUID), "=", p_modelState.HashTable("GUID")), True, Nothing, 0, "*")
+        DoSelectWithoutDisplay(p_modelState, tmpSchemaScriptCode.TableName, New Search.Item(tmpSchemaScriptCode.Fn(Common.Schema.SwitchScriptCode.Fields.ScriptGUID), "=", p_modelState.HashTable("GUID"), DbType.Guid), True, Nothing, 0, "*")
 
 
         tmpSchemaScriptParameter = New Common.Schema.SwitchScriptParameter()
-        DoSelectWithoutDisplay(p_modelState, tmpSchemaScriptParameter.TableName, New Search.Item(tmpSchemaScriptParameter.Fn(Common.Schema.SwitchScriptParameter.Fields.GUID), "=", p_modelState.HashTable("GUID")), True, Nothing, 0, "*")
+        DoSelectWithoutDisplay(p_modelState, tmpSchemaScriptParameter.TableName, New Search.Item(tmpSchemaScriptParameter.Fn(Common.Schema.SwitchScriptParameter.Fields.ScriptGUID), "=", p_modelState.HashTable("GUID"), DbType.Guid), True, Nothing, 0, "*")
 
         'get ALL switch setting definitions.
         tmpSchemaScriptSettingDef = New Common.Schema.SwitchSettingDefinition()
