@@ -4,7 +4,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' The switch screen's settings through the in-process dispatcher: Switch.SELECT gives the switch
 ''' the global settings whose definitions fit its type (their values from the definitions'
-''' descriptions), and the common settings list makes a row for each common definition.
+''' descriptions), the common settings list makes a row for each common definition, and a new
+''' definition gives the switches of its type their setting.
 ''' </summary>
 Public Class SwitchSettingsTests
     Implements IClassFixture(Of DaoTestDatabase)
@@ -53,6 +54,31 @@ Public Class SwitchSettingsTests
         Dim row As DataRow = DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0).Rows.Find(definition)
         Assert.Equal("Prompt Timeout", row("Setting_Name"))
         Assert.Equal("30", Sql("SELECT Initial_Value FROM SwitchCommonSetting WHERE SettingGUID = '" & definition.ToString & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub InsertingDefinitionsAddsTheirSettings()
+        Dim switchId As Guid = Guid.NewGuid
+        Sql("INSERT INTO Switch (GUID, Switch_Name, Switch_Type) VALUES ('" & switchId.ToString & "', 'Second Switch', 3)")
+        Dim begin As New ModelState("SwitchSettingDefinition.INSERT.BEGIN")
+        WinServiceController.TransferControl(begin, True, False)
+        Assert.Null(begin.Exception)
+        Dim ds As DataSet = DirectCast(begin.HashTable("DataSet"), DataSet)
+        Dim row As DataRow = ds.Tables(0).NewRow
+        row("GUID") = Guid.NewGuid
+        row("Setting_Type") = 1
+        row("Setting_Category") = "Dial"
+        row("Setting_Name") = "Trunk Digit"
+        row("Switch_Type") = 3
+        row("Data_Type") = "Number"
+        row("Description") = "Default:8!"
+        ds.Tables(0).Rows.Add(row)
+        Dim ms As New ModelState("SwitchSettingDefinition.INSERT")
+        ms.HashTable("DataSet") = ds
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Assert.Equal("8", Sql("SELECT Initial_Value FROM SwitchGlobalSetting WHERE SwitchGUID = '" & switchId.ToString & "'"))
     End Sub
 
     Private Function AddDefinition(settingType As Integer, name As String, switchType As String, description As String) As Guid
