@@ -90,8 +90,8 @@ Public Class SwitchCommonSetting
 
         'Make column readonly when bound to grid
         For Each col As DataColumn In CType(p_modelState.HashTable.Item("DataSet"), DataSet).Tables(0).Columns
-            ' Only InitialValue stays editable in the grid.
-            If col.ColumnName <> SwitchCommonSettingsDetailed.Fields.InitialValue.ToString Then
+            ' Only Initial_Value stays editable in the grid.
+            If col.ColumnName <> SwitchCommonSettingsDetailed.Fields.Initial_Value.ToString Then
                 col.ReadOnly = True
             End If
         Next

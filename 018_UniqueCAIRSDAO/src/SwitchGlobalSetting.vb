@@ -46,8 +46,8 @@ Public Class SwitchGlobalSetting
 
         'Make column readonly when bound to grid
         For Each col As DataColumn In CType(p_modelState.HashTable.Item("DataSet"), DataSet).Tables(0).Columns
-            ' Only NewValue stays editable in the grid. All other columns become read-only.
-            If col.ColumnName <> SwitchGlobalSettingsDetailed.Fields.NewValue.ToString Then
+            ' Only Initial_Value stays editable in the grid. All other columns become read-only.
+            If col.ColumnName <> SwitchGlobalSettingsDetailed.Fields.Initial_Value.ToString Then
                 col.ReadOnly = True
             End If
         Next

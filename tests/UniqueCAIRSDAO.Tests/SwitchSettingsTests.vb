@@ -4,7 +4,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' The switch screen's settings through the in-process dispatcher: Switch.SELECT gives the switch
 ''' the global settings whose definitions fit its type (their values from the definitions'
-''' descriptions), the common settings list makes a row for each common definition, and a new
+''' descriptions) that the screen lists with only the value editable, the common settings list makes
+''' a row for each common definition, and a new
 ''' definition gives the switches of its type their setting.
 ''' </summary>
 Public Class SwitchSettingsTests
@@ -41,6 +42,9 @@ Public Class SwitchSettingsTests
         Assert.Equal(2, values.Count)
         Assert.Equal("9", values("Outside Line Digit"))
         Assert.Equal("4", values("Extension Length"))
+        Dim columns As DataColumnCollection = DirectCast(settings.HashTable("DataSet"), DataSet).Tables(0).Columns
+        Assert.False(columns("Initial_Value").ReadOnly)
+        Assert.True(columns("Setting_Name").ReadOnly)
     End Sub
 
     <Fact>
@@ -53,6 +57,7 @@ Public Class SwitchSettingsTests
         Assert.Null(ms.Exception)
         Dim row As DataRow = DirectCast(ms.HashTable("DataSet"), DataSet).Tables(0).Rows.Find(definition)
         Assert.Equal("Prompt Timeout", row("Setting_Name"))
+        Assert.False(row.Table.Columns("Initial_Value").ReadOnly)
         Assert.Equal("30", Sql("SELECT Initial_Value FROM SwitchCommonSetting WHERE SettingGUID = '" & definition.ToString & "'"))
     End Sub
 
