@@ -4,9 +4,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' The switch screen's settings through the in-process dispatcher: Switch.SELECT gives the switch
 ''' the global settings whose definitions fit its type (their values from the definitions'
-''' descriptions) that the screen lists with only the value editable, the common settings list makes
-''' a row for each common definition, and a new
-''' definition gives the switches of its type their setting.
+''' descriptions), listed with only the value editable; the common settings list makes a row for
+''' each common definition; a new definition gives the switches of its type their setting.
 ''' </summary>
 Public Class SwitchSettingsTests
     Implements IClassFixture(Of DaoTestDatabase)
