@@ -173,10 +173,6 @@ Namespace Schema
             LineItemDescription
             IsMissionFundedCharge
             ItemDeleted
-            EquipmentServiceAssignedBilledHistoryGUID
-            EquipmentServiceAssignedCharge
-            EquipmentServiceAssignedTypeOfService
-            EquipmentServiceAssignedNote
             ChargePeriodCost
             IsChargePeriodRecurring
             ServiceId
