@@ -397,20 +397,18 @@ namespace Unique.CAIRS
         {
             if (itemTable == null) return false;
 
+            // The dataset table is looked up by table name; DataTableCollection returns null when
+            // it is not there, and the table is then treated as not generated (a view class that
+            // inherits a table class then goes on to ViewToJSON with an untouched result).
+            var ukConstraintList = dsSchema.Tables[itemTable.TableName];
+
+            if (ukConstraintList == null) return false;
+
             result.Table = new TableDefinition();
 
             // Update common properties and schema changes
             UpdateCommonProperties(data, (IClsDataDefinition)itemTable, result);
-            // Schema changes are recorded before the dataset lookup, so a table that is not in the
-            // dataset still has its properties and changes filled in on a result that is then
-            // thrown away.
             UpdateSchemaChanges(result.Table, itemTable as IClsChangedSchema);
-
-            // The dataset table is looked up by table name; DataTableCollection returns null when
-            // it is not there, and the table is then treated as not generated.
-            var ukConstraintList = dsSchema.Tables[itemTable.TableName];
-
-            if (ukConstraintList == null) return false;
 
             foreach (Constraint ukItem in ukConstraintList.Constraints)
             {
