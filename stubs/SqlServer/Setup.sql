@@ -181,8 +181,15 @@ CREATE OR REPLACE VIEW sys.tds_tables AS
 DROP VIEW IF EXISTS sys.tds_views;
 CREATE OR REPLACE VIEW sys.tds_views AS
   SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(n.name, c.relname)::citext AS table_name,
-         pg_get_viewdef(c.oid)::citext AS view_definition, 'NONE'::citext AS check_option, 'NO'::citext AS is_updatable
+         left(coalesce(obj_description(c.oid, 'pg_class'), pg_get_viewdef(c.oid)), 4000)::citext AS view_definition, 'NONE'::citext AS check_option, 'NO'::citext AS is_updatable
   FROM pg_class c LEFT JOIN sys.tds_names n ON n.lname = c.relname WHERE c.relnamespace = 'public'::regnamespace AND c.relkind = 'v';
+-- a view's whole T-SQL text as CREATE VIEW or ALTER VIEW gave it (kept as the view's comment; INFORMATION_SCHEMA.VIEWS cuts it at 4000),
+-- and a stored procedure's
+CREATE OR REPLACE VIEW sys.sql_modules AS
+  SELECT c.oid::integer AS object_id, coalesce(obj_description(c.oid, 'pg_class'), pg_get_viewdef(c.oid))::citext AS definition
+  FROM pg_class c WHERE c.relnamespace = 'public'::regnamespace AND c.relkind = 'v'
+  UNION ALL
+  SELECT hashtext(p.lname), p.definition::citext FROM sys.tds_procedures p;
 CREATE OR REPLACE VIEW sys.tds_columns AS
   SELECT current_database()::citext AS table_catalog, 'dbo'::citext AS table_schema, coalesce(nt.name, c.table_name)::citext AS table_name,
          coalesce(nc.name, c.column_name)::citext AS column_name, c.ordinal_position::integer AS ordinal_position, c.column_default::citext AS column_default,

@@ -352,6 +352,11 @@ namespace SqlServerStandIn
                 case CreateIndexStatement ci:
                     Place(ci.Name.Value, ci.OnFileGroupOrPartitionScheme, false);
                     break;
+                case ViewStatementBody v:
+                    // the T-SQL text the view was made with, as SQL Server's catalog reports it (Setup.sql: sys.sql_modules, INFORMATION_SCHEMA.VIEWS)
+                    places.Add("COMMENT ON VIEW " + Ident(PgName(v.SchemaObjectName.BaseIdentifier.Value)) + " IS "
+                        + Lit(string.Concat(Enumerable.Range(st.FirstTokenIndex, st.LastTokenIndex - st.FirstTokenIndex + 1).Select(k => st.ScriptTokenStream[k].Text))));
+                    break;
             }
             if (places.Count == 0) return step;
             var block = new BlockStep { Steps = { step } };

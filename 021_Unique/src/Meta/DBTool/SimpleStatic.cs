@@ -57,9 +57,10 @@ namespace Unique.Meta.DBTool
             }
             using (SqlConnection conn = new SqlConnection(connString))
             using (SqlCommand cmd = new SqlCommand(
-                "SELECT c.TABLE_NAME, c.COLUMN_NAME, c.DATA_TYPE, c.CHARACTER_MAXIMUM_LENGTH, c.IS_NULLABLE, t.TABLE_TYPE, v.VIEW_DEFINITION " +
+                "SELECT c.TABLE_NAME, c.COLUMN_NAME, c.DATA_TYPE, c.CHARACTER_MAXIMUM_LENGTH, c.IS_NULLABLE, t.TABLE_TYPE, m.definition " +
                 "FROM INFORMATION_SCHEMA.COLUMNS c INNER JOIN INFORMATION_SCHEMA.TABLES t ON t.TABLE_NAME = c.TABLE_NAME " +
-                "LEFT OUTER JOIN INFORMATION_SCHEMA.VIEWS v ON v.TABLE_NAME = c.TABLE_NAME", conn))
+                // The whole view text: INFORMATION_SCHEMA.VIEWS cuts VIEW_DEFINITION at 4000 characters.
+                "LEFT OUTER JOIN sys.views v ON v.name = c.TABLE_NAME LEFT OUTER JOIN sys.sql_modules m ON m.object_id = v.object_id", conn))
             {
                 // A whole database's columns with each view's text can take longer than the
                 // default 30 seconds.
