@@ -79,16 +79,16 @@ Partial Public Class FrmCommonSettings
 	End Function
 
 	''' <summary>
-	''' Picks the InitialValue cell editor from the row's DataType. Boolean gets a checkbox and
-	''' Number a non-negative double. String, a null DataType and any other value keep the
+	''' Picks the Initial_Value cell editor from the row's Data_Type. Boolean gets a checkbox and
+	''' Number a non-negative double. String, a null Data_Type and any other value keep the
 	''' default editor.
 	''' </summary>
 	Private Sub m_UltraGrid_BeforeCellActivate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) Handles m_ultraGrid.BeforeCellActivate
 
 		Select Case e.Cell.Column.Key
-			Case Unique.CAIRS.Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.InitialValue.ToString
+			Case Unique.CAIRS.Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Initial_Value.ToString
 
-				Dim settingDataType As Object = e.Cell.Row.Cells(Unique.CAIRS.Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.DataType.ToString).Value
+				Dim settingDataType As Object = e.Cell.Row.Cells(Unique.CAIRS.Common.Schema.View.SwitchGlobalSettingsDetailed.Fields.Data_Type.ToString).Value
 
 				If settingDataType Is System.DBNull.Value Then
 					GoTo Exit_Public_m_UltraGrid_BeforeCellActivate
@@ -132,7 +132,7 @@ Exit_Public_m_UltraGrid_BeforeCellActivate:
 	End Sub
 
 	''' <summary>
-	''' Overwrites CommonValue in every grid row with the default parsed from its Description. A
+	''' Overwrites Initial_Value in every grid row with the default parsed from its Description. A
 	''' row whose description gives an empty default keeps its current value.
 	''' </summary>
 	Public Sub SetDefaultInitialValue()
@@ -142,7 +142,7 @@ Exit_Public_m_UltraGrid_BeforeCellActivate:
 			Dim settingDescription As String = CType(row.Cells(Unique.CAIRS.Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Description.ToString).Value, String)
 			Dim defaultValue As String = Me.GetDefaultInitialValue(settingDescription)
 			If defaultValue <> "" Then
-				row.Cells(Unique.CAIRS.Common.Schema.View.SwitchCommonSettingsDetailed.Fields.CommonValue.ToString).Value = defaultValue
+				row.Cells(Unique.CAIRS.Common.Schema.View.SwitchCommonSettingsDetailed.Fields.Initial_Value.ToString).Value = defaultValue
 			End If
 
 		End While

@@ -78,15 +78,15 @@ Partial Public Class FrmGlobalSettings
 
 	''' <summary>
 	''' Applies the same editor rules as the common settings form. Boolean gets a checkbox with
-	''' a True/False list and Number a non-negative double. String or a null DataType keep the
+	''' a True/False list and Number a non-negative double. String or a null Data_Type keep the
 	''' default editor.
 	''' </summary>
 	Private Sub m_UltraGrid_BeforeCellActivate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableCellEventArgs) Handles m_UltraGrid.BeforeCellActivate
 
 		Select Case e.Cell.Column.Key
-			Case Schema.View.SwitchGlobalSettingsDetailed.Fields.InitialValue.ToString
+			Case Schema.View.SwitchGlobalSettingsDetailed.Fields.Initial_Value.ToString
 
-				Dim settingDataType As Object = e.Cell.Row.Cells(Schema.View.SwitchGlobalSettingsDetailed.Fields.DataType.ToString).Value
+				Dim settingDataType As Object = e.Cell.Row.Cells(Schema.View.SwitchGlobalSettingsDetailed.Fields.Data_Type.ToString).Value
 
 				If settingDataType Is System.DBNull.Value Then
 					GoTo Exit_Public_m_UltraGrid_BeforeCellActivate

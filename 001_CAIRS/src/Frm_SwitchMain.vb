@@ -1172,10 +1172,10 @@ Public Class Frm_SwitchMain
         rows = m_frmGlobals.GridControl1.uGrid.Rows.GetEnumerator()
         Do While (rows.MoveNext)
             row = rows.Current
-            newValue = GetDefaultInitialValue(row.Cells(SwitchGlobalSettingsDetailed.Fields._6.ToString).Value.ToString)
+            newValue = GetDefaultInitialValue(row.Cells(SwitchGlobalSettingsDetailed.Fields.Description.ToString).Value.ToString)
             ' Rows whose description yields no default keep their current value.
             If newValue <> "" Then
-                row.Cells(SwitchGlobalSettingsDetailed.Fields._5.ToString).Value = newValue 'Asi : Global Variable Value
+                row.Cells(SwitchGlobalSettingsDetailed.Fields.Initial_Value.ToString).Value = newValue 'Asi : Global Variable Value
             End If
         Loop
 

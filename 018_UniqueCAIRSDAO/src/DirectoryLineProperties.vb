@@ -432,14 +432,14 @@ Public Class DirectoryLineProperties
 
         ' Build command text 
 
-        DBCB.AddRawSQLText("SELECT " & Scripts.Fn(Schema.SwitchScriptMain.Fields.SwitchScriptMainGuid, False))
+        DBCB.AddRawSQLText("SELECT " & Scripts.Fn(Schema.SwitchScriptMain.Fields.GUID, False))
 
         DBCB.AddRawSQLText(" FROM ")
         DBCB.AddRawSQLText(Scripts.TableName)
         DBCB.AddRawSQLText(" WHERE ")
 
         ' add in query condition
-        DBCB.AddSQLExpression(Scripts.Fn(Schema.SwitchScriptMain.Fields.ScriptName, False), "=", scriptName, DbType.String)
+        DBCB.AddSQLExpression(Scripts.Fn(Schema.SwitchScriptMain.Fields.Script_Name, False), "=", scriptName, DbType.String)
 
         DBCB.AddRawSQLText(" AND ")
 

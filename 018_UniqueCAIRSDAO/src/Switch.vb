@@ -175,7 +175,7 @@ Public Class Switch
                     If Utilities.ADOMod.IsDataTableWithRows(dt) Then
                         Dim reqRow As DataRow = dt.Rows(0)
                         Dim pkguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.ScriptGUID)))
-                        Dim SwitchScript As String = ExecuteScalarByRecord(helper, "SwitchScriptMain", Schema.SwitchScriptMain.Fields.ScriptName.ToString, pkguid, "GUID", False).ToString
+                        Dim SwitchScript As String = ExecuteScalarByRecord(helper, "SwitchScriptMain", Schema.SwitchScriptMain.Fields.Script_Name.ToString, pkguid, "GUID", False).ToString
                         outputRow(returnSch.Fn(Schema.SwitchRefreshDerived.Fields.SwitchScript)) = SwitchScript
 
                         Dim userguid As Guid = Utilities.GuidHelper.ObjectToGuid(reqRow.Item(reqsch.Fn(Schema.SwitchRequest.Fields.UserGUID)))

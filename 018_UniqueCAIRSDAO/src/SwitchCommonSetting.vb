@@ -23,7 +23,7 @@ Public Class SwitchCommonSetting
         Dim baseHelper As New DAOBase.DAOBaseHelper("SwitchCommonSetting", DAOBase.DAOBaseHelper.Options.None)
         baseHelper.SourceSchema = New SwitchCommonSettingsDetailed
 
-        baseHelper.PrimaryKeyName = SwitchCommonSettingsDetailed.Fields.SwitchSettingDefinitionGuid.ToString
+        baseHelper.PrimaryKeyName = SwitchCommonSettingsDetailed.Fields.SettingGUID.ToString
         baseHelper.Actions.SelectKey = "SwitchCommonSetting.SELECT"
         baseHelper.Actions.InsertKey = "SwitchCommonSetting.INSERT"
         baseHelper.Actions.DeleteKey = "SwitchCommonSetting.DELETE"

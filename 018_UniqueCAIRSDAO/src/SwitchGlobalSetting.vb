@@ -28,7 +28,7 @@ Public Class SwitchGlobalSetting
         baseHelper.SourceSchema = New SwitchGlobalSettingsDetailed
 
         baseHelper.ParentGuidFieldName = SwitchGlobalSettingsDetailed.Fields.SwitchGuid.ToString
-        baseHelper.PrimaryKeyName = SwitchGlobalSettingsDetailed.Fields.SwitchSettingDefinitionGuid.ToString
+        baseHelper.PrimaryKeyName = SwitchGlobalSettingsDetailed.Fields.SettingGUID.ToString
         baseHelper.Actions.SelectKey = "SwitchGlobalSetting.SELECT"
         baseHelper.Actions.InsertKey = "SwitchGlobalSetting.INSERT"
         baseHelper.Actions.DeleteKey = "SwitchGlobalSetting.DELETE"

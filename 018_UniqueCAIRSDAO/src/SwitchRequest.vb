@@ -752,7 +752,7 @@ Public Class SwitchRequest
     For Each row As DataRow In scripts.Tables(0).Rows
       If row.RowState = DataRowState.Deleted Then Continue For
       requestID = CType(row("RequestId"), Guid)
-      scriptGUID = CType(row(schScriptMain.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID)), Guid)
+      scriptGUID = CType(row(schScriptMain.Fn(Schema.SwitchScriptMain.Fields.GUID)), Guid)
 
       '--------SCHEDULE SWITCH EVENT---------------
       'If there is a value in the Scheduled Execution time, set variable

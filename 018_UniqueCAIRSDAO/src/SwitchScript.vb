@@ -102,13 +102,13 @@ Public Class SwitchScript
         Dim sqlTextHelperParam As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelperParam)
 
 
-        sqlTextHelperParam.AddRawSQLText("SELECT " & swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID) & ",")
-        sqlTextHelperParam.AddRawSQLText(swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName))
+        sqlTextHelperParam.AddRawSQLText("SELECT " & swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.GUID) & ",")
+        sqlTextHelperParam.AddRawSQLText(swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.Script_Name))
 
         sqlTextHelperParam.AddRawSQLText(" FROM " & swScriptRowParam.TableName)
 
         sqlTextHelperParam.AddRawSQLText(" WHERE ")
-        sqlTextHelperParam.AddSQLExpression("Enabled", "=", True, DbType.Boolean)
+        sqlTextHelperParam.AddSQLExpression(swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.IsPublic), "=", True, DbType.Boolean)
         daParam.SelectCommand = sqlTextHelperParam.BuildDbCommand()
         daParam.SelectCommand.Connection = OrclConn
         daParam.Fill(resultsDSp)
@@ -121,7 +121,7 @@ Public Class SwitchScript
         Dim displayHelper As DisplayBuilderHelper = New DisplayBuilderHelper()
         ' Values above 255 make CByte throw an OverflowException.
         Dim switchTypeID As Byte = CByte(p_modelState.HashTable("SwitchType"))
-        Dim searchItem As Utilities.Search.Item = New Utilities.Search.Item(Schema.SwitchScriptMain.Fields.SwitchTypeID.ToString(), "=", switchTypeID, DbType.Byte, "")
+        Dim searchItem As Utilities.Search.Item = New Utilities.Search.Item(Schema.SwitchScriptMain.Fields.SwitchType.ToString(), "=", switchTypeID, DbType.Byte, "")
 
         Dim dsDisplay As DataSet = displayHelper.BuildDisplayDataByUserPrivileges("SwitchScriptAssoc.List", m_UserPrivs, searchItem)
         p_modelState.HashTable("DataSet") = dsDisplay
@@ -233,20 +233,18 @@ Public Class SwitchScript
         Dim tmpDs As DataSet
         Dim tmpScriptGuid As Guid
         Dim tmpScriptFname As String
-        Dim tmpExecOrder As Integer
 
 
         sqlHelper.AddRawSQLText(" SELECT * FROM " & scriptRow.TableName)
-        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, True))
+        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, True))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
         tmpDs = daoHelper.DB.ExecuteDataSet(sqlHelper.BuildDbCommand())
         ' Zero matches and duplicate matches both stop the assignment, so an insert is never built
         ' against an ambiguous script.
         If tmpDs.Tables(0).Rows.Count <> 1 Then Throw New Exception("Can't find Script entry")
-        tmpScriptGuid = CType(tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID)), Guid)
-        tmpScriptFname = tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName)).ToString()
-        tmpExecOrder = CInt(tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ExecOrder)))
+        tmpScriptGuid = CType(tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID)), Guid)
+        tmpScriptFname = tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name)).ToString()
         ' The builder is reused, so the SELECT text and its parameter must be cleared before the
         ' INSERT is built.
         sqlHelper.Reset()
@@ -259,7 +257,7 @@ Public Class SwitchScript
         sqlHelper.AddRawSQLText(",")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), tmpScriptGuid, DbType.Guid)
         sqlHelper.AddRawSQLText(",")
-        ' The exec order comes from the caller's row, not from the script's default read above.
+        ' The exec order comes from the caller's row (the script row has none).
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
         sqlHelper.AddRawSQLText(",")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.TableKeyValue), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.KeyValue)), DbType.Guid)
@@ -302,11 +300,11 @@ Public Class SwitchScript
         Dim assignmentRow As Schema.SwitchScriptTableAssoc = New Schema.SwitchScriptTableAssoc()
 
         sqlHelper.AddRawSQLText(" SELECT Count(*) FROM " & scriptRow.TableName)
-        sqlHelper.AddRawSQLText(" JOIN " & assignmentRow.TableName & " ON " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, True))
+        sqlHelper.AddRawSQLText(" JOIN " & assignmentRow.TableName & " ON " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, True))
         sqlHelper.AddRawSQLText(" = " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, True))
-        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName, True))
+        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name, True))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName), ScriptName, DbType.String)
+        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name), ScriptName, DbType.String)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -437,14 +435,13 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptMain.Fields.ScriptGUID.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.ScriptFileName.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.ExecOrder.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.RelatedFieldName.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.SwitchTypeID.ToString() & "]")
+        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptMain.Fields.GUID.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.Script_Name.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.SwitchType.ToString() & "]")
 
         sqlText.AddRawSQLText(" FROM SwitchScriptMain WHERE ")
-        sqlText.AddSQLExpression(Schema.SwitchScriptMain.Fields.ScriptGUID.ToString(), "=", scriptGuid, DbType.Guid)
+        sqlText.AddSQLExpression(Schema.SwitchScriptMain.Fields.GUID.ToString(), "=", scriptGuid, DbType.Guid)
         Dim returnDs As DataSet = sqlHelper.DB.ExecuteDataSet(sqlText.BuildDbCommand())
         Dim returnDt As DataTable = returnDs.Tables(0)
 
@@ -576,8 +573,8 @@ Public Class SwitchScript
     End Function
 
     ''' <summary>
-    ''' Only enabled scripts for this table, switch type and row state are returned. SwitchTypeID
-    ''' and RowState are compared as Int32 here.
+    ''' Only enabled (public) scripts for this table, switch type and row state are returned. SwitchType
+    ''' and DataRowState are compared as Int32 here.
     ''' </summary>
     Private Function GetPossibleScriptList(tableName As String, switchType As Unique.DTO.Table.Switch.SwitchType, rowState As SwitchScriptTableAssoc.DataRowState) As List(Of Guid)
         Dim daoHelper As DAOHelper = New DAOHelper()
@@ -591,23 +588,23 @@ Public Class SwitchScript
         Dim OrclConn As System.Data.Common.DbConnection = daoHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False))
+        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False))
         sqlText.AddRawSQLText(" FROM " & scriptRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.RelatedTableName, False), "=", tableName, DbType.String)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable, False), "=", tableName, DbType.String)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.SwitchTypeID, False), "=", switchType, DbType.Int32)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.SwitchType, False), "=", switchType, DbType.Int32)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.RowState, False), "=", rowState, DbType.Int32)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.DataRowState, False), "=", rowState, DbType.Int32)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Enabled, False), "=", True, DbType.Boolean)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.IsPublic, False), "=", True, DbType.Boolean)
         daHelper.SelectCommand = sqlText.BuildDbCommand()
         daHelper.SelectCommand.Connection = OrclConn
         daHelper.Fill(ds)
 
         If ds.Tables.Count > 0 Then
             For Each dr As DataRow In ds.Tables(0).Rows
-                possibleScriptList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False)).ToString()))
+                possibleScriptList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False)).ToString()))
             Next
         End If
         Return possibleScriptList
@@ -736,10 +733,10 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT " & SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedTableName, False))
+        sqlText.AddRawSQLText("SELECT " & SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable, False))
         sqlText.AddRawSQLText(" FROM " & SwitchScriptMainRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False), "=", scriptGUID, DbType.Guid)
+        sqlText.AddSQLExpression(SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False), "=", scriptGUID, DbType.Guid)
         Return CType(sqlHelper.DB.ExecuteScalar(sqlText.BuildDbCommand()), String).ToString()
     End Function
 
@@ -760,21 +757,21 @@ Public Class SwitchScript
         Dim OrclConn As System.Data.Common.DbConnection = daoHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        sqlText.AddRawSQLText("SELECT " & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False) & "," & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName, False))
+        sqlText.AddRawSQLText("SELECT " & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False) & "," & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name, False))
         sqlText.AddRawSQLText(" FROM " & scriptMainRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedTableName, False), "=", tableName, DbType.String)
+        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable, False), "=", tableName, DbType.String)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.SwitchTypeID, False), "=", switchTypeId, DbType.Byte)
+        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.SwitchType, False), "=", switchTypeId, DbType.Byte)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RowState, False), "=", rowSt, DbType.Byte)
+        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.DataRowState, False), "=", rowSt, DbType.Byte)
 
         daHelper.SelectCommand = sqlText.BuildDbCommand()
         daHelper.SelectCommand.Connection = OrclConn
         daHelper.Fill(resultsDSn)
         Dim scriptGuid As Guid
         If resultsDSn.Tables(0).Rows.Count > 0 Then
-            scriptGuid = New Guid(resultsDSn.Tables(0).Rows(0)(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False)).ToString())
+            scriptGuid = New Guid(resultsDSn.Tables(0).Rows(0)(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False)).ToString())
         End If
         modState.HashTable.Add("ScriptGUID", scriptGuid)
     End Sub

@@ -138,20 +138,6 @@ Partial Public Class SwitchGlobalSettingsDetailed
         Description
         Help
         Data_Type
-        InitialValue
-        DataType
-        _6
-        _5
-        SwitchSettingDefinitionGuid
-        NewValue
-        Name
-        ScreenID
-        Category
-        ManagementPrivilegeDesc
-        Value96NExt
-        SwitchSoftwareName
-        SwitchSoftwareVersion
-        SwitchSettingType
     End Enum
 End Class
 End Class

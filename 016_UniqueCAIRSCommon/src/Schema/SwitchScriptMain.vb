@@ -247,17 +247,6 @@ Namespace Schema
             ScriptReqStatus
             ScriptParameters
             IgnoreDelayEndTime
-            GetGuid
-            ScriptGUID
-            ScriptFileName
-            SwitchTypeID
-            ExecOrder
-            RelatedFieldName
-            RelatedTableName
-            RowState
-            Enabled
-            SwitchScriptMainGuid
-            UID
             AddAtEnd
         End Enum
 

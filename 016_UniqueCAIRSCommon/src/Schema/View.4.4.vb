@@ -117,14 +117,6 @@ Partial Public Class View
             Description
             Help
             Data_Type
-            CommonValue
-            SwitchSettingDefinitionGuid
-            Name
-            ScreenID
-            Category
-            InitialValue
-            ManagementPrivilegeDesc
-            Value96NExt
         End Enum
     End Class
 End Class
