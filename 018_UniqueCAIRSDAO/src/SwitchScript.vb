@@ -451,7 +451,7 @@ Public Class SwitchScript
     End Function
 
     ''' <summary>
-    ''' Parameters are returned in ParameterOrderInScript order, which is the order the script
+    ''' Parameters are returned in SortPosition order, which is the order the script
     ''' expects them.
     ''' </summary>
     Private Function GetScriptParameters(scriptGuid As Guid) As DataTable
@@ -461,20 +461,17 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptParameter.Fields.Name.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ParameterType.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.FieldSize.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ValueIfNULL.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.RelatedField.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.Direction.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ParameterGUID.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ReadOnly.ToString() & "],")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.AllowDBNull.ToString())
+        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptParameter.Fields.Parameter_Name.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.Data_Type.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.DefaultValue.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.IsByRef.ToString() & "],")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.IsOptional.ToString())
 
 
         sqlText.AddRawSQLText(" FROM SwitchScriptParameter WHERE ")
         sqlText.AddSQLExpression(Schema.SwitchScriptParameter.Fields.ScriptGUID.ToString(), "=", scriptGuid, DbType.Guid)
-        sqlText.AddRawSQLText(" ORDER BY " & Schema.SwitchScriptParameter.Fields.ParameterOrderInScript.ToString())
+        sqlText.AddRawSQLText(" ORDER BY " & Schema.SwitchScriptParameter.Fields.SortPosition.ToString())
 
         Dim returnDs As DataSet = sqlHelper.DB.ExecuteDataSet(sqlText.BuildDbCommand())
         Dim returnDt As DataTable = returnDs.Tables(0)
@@ -612,7 +609,7 @@ Public Class SwitchScript
 
     ''' <summary>
     ''' Works on dsDisplay.Tables(0) only, in two passes. The first pass marks existing columns
-    ''' whose name equals a parameter's RelatedField as required and attaches the parameter name.
+    ''' whose name equals a parameter's RelatedCAIRSField as required and attaches the parameter name.
     ''' The second pass adds a String column for each parameter that has no display column yet.
     ''' </summary>
     Private Sub AddRequiredFieldsAndParameterNamesToDisplay(dsDisplay As DataSet, scriptList As List(Of Guid), modelState As Utilities.ModelState)
@@ -624,8 +621,8 @@ Public Class SwitchScript
 
         If parameterTable.Rows.Count > 0 Then
             For Each aRow As DataRow In parameterTable.Rows
-                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedField, False)).ToString()
-                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString()
+                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField, False)).ToString()
+                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString()
                 For Each column As DataColumn In dsDisplay.Tables(0).Columns
 
                     If paramName = column.ColumnName Then
@@ -635,9 +632,9 @@ Public Class SwitchScript
                 Next
             Next
             For Each aRow As DataRow In parameterTable.Rows
-                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedField, False)).ToString()
-                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString()
-                ' A parameter with a blank RelatedField is shown under a column named after the
+                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField, False)).ToString()
+                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString()
+                ' A parameter with a blank RelatedCAIRSField is shown under a column named after the
                 ' parameter itself.
                 If paramName = "" Then
                     If ColumnExistsWithParameterName(dsDisplay.Tables(0), parNName) Then Exit For
@@ -647,10 +644,10 @@ Public Class SwitchScript
                     dColumn = New DataColumn(paramName, GetType(System.String))
 
                     dsDisplay.Tables(0).Columns.Add(dColumn)
-                    Display.Properties.ParameterName(dColumn) = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString()
-                    ' AllowDBNull is read through its string form, so it must hold "True" or
+                    Display.Properties.ParameterName(dColumn) = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString()
+                    ' IsOptional is read through its string form, so it must hold "True" or
                     ' "False".
-                    If Not CBool(aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.AllowDBNull, False)).ToString()) Then
+                    If Not CBool(aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.IsOptional, False)).ToString()) Then
                         Display.Properties.ColumnRequired(dColumn) = True
                     End If
                 End If
@@ -682,7 +679,7 @@ Public Class SwitchScript
 
     ''' <summary>
     ''' Returns the parameters of all given scripts in one table. The table is ordered by
-    ''' ParameterOrderInScript across every script, not grouped per script. The GUIDs are placed
+    ''' SortPosition across every script, not grouped per script. The GUIDs are placed
     ''' directly into the IN list text.
     ''' </summary>
     Public Function GetSwitchScriptParameterFieldsAndNames(switchScriptGuid As List(Of Guid)) As DataTable
@@ -703,18 +700,16 @@ Public Class SwitchScript
 
 
         sqlText.AddRawSQLText("SELECT " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.AllowDBNull, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.FieldSize, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ValueIfNULL, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ScriptXMLQueryData, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedField, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.IsOptional, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.DefaultValue, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField, False))
         sqlText.AddRawSQLText(" FROM " & parameterRow.TableName)
 
         sqlText.AddRawSQLText(" WHERE ")
         sqlText.AddRawSQLText(parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False))
         sqlText.AddRawSQLText(" IN (" & sscript & ")")
-        sqlText.AddRawSQLText(" ORDER BY " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ParameterOrderInScript, False))
+        sqlText.AddRawSQLText(" ORDER BY " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.SortPosition, False))
 
         daHelper.SelectCommand = sqlText.BuildDbCommand()
         daHelper.SelectCommand.Connection = OrclConn
@@ -1006,7 +1001,7 @@ Public Class SwitchScript
             Dim tempCairsParameters() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "'")
             For cairsParamIndex As Integer = 0 To tempCairsParameters.Length - 1
                 Dim cairsParam = tempCairsParameters(cairsParamIndex)
-                Dim importedParams() As DataRow = importDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False) & "='" & cairsParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString() & "'")
+                Dim importedParams() As DataRow = importDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False) & "='" & cairsParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString() & "'")
                 If importedParams.Length = 0 Then
                     cairsParam.Delete()
                 End If
@@ -1019,7 +1014,7 @@ Public Class SwitchScript
             Dim tempParameters() As DataRow = importDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "'")
             For j = 0 To tempParameters.Length - 1
                 Dim tempParameter As DataRow = tempParameters(j)
-                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False) & "='" & tempParameter(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString() & "'")
+                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False) & "='" & tempParameter(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString() & "'")
                 ' Imported parameters with no stored match are left for the add pass below.
                 If cairsParams.Length > 0 Then
                     If CompareScriptParamsRow(tempParameter, cairsParams(0)) = False Then
@@ -1032,7 +1027,7 @@ Public Class SwitchScript
             'add new rows
             For paramIndex As Integer = 0 To tempParameters.Length - 1
                 Dim tempParam = tempParameters(paramIndex)
-                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False) & "='" & tempParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString() & "'")
+                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False) & "='" & tempParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString() & "'")
                 If cairsParams.Length = 0 Then
                     Dim newRow As DataRow = cairsDataTable.NewRow()
                     UpdateScriptParamsRow(tempParam, newRow)

@@ -194,16 +194,6 @@ Namespace Schema
             SwitchScriptGUID
             SwitchScriptMainGuid
             Description
-            ParameterType
-            FieldSize
-            ValueIfNULL
-            RelatedField
-            Direction
-            ParameterGUID
-            [ReadOnly]
-            AllowDBNull
-            ParameterOrderInScript
-            ScriptXMLQueryData
             paramName
             relatedFieldGuid
             Argument
