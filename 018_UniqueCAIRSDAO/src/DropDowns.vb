@@ -193,7 +193,7 @@ Public Class DropDowns
                        hasDto = True
 
                    Case View.SwitchScriptAssociation.ViewNameShared & "." & View.SwitchScriptAssociation.Fields.RunFromWorkCenterGUID.ToString
-                       BuildDbDropDown(dCol.ColumnName, Schema.WorkCenter.TblName, Schema.WorkCenter.Fields.GUID.ToString, Schema.WorkCenter.Fields.WorkCenterName.ToString)
+                       BuildDbDropDown(dCol.ColumnName, Schema.WorkCenter.TblName, Schema.WorkCenter.Fields.GUID.ToString, Schema.WorkCenter.Fields.Work_Center_Name.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        hasDto = True
 
