@@ -196,7 +196,7 @@ Public Class SwitchScript
 
     ''' <summary>
     ''' Changes only the parent script and exec order of the assignment found by
-    ''' ScriptAssignmentGUID. The table key value is left as it is.
+    ''' its GUID. The table key value is left as it is.
     ''' </summary>
     Private Overloads Function createUpdateCommand(daoHelper As DAOHelper, dr As DataRow) As DbCommand
         Dim sqlHelper As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
@@ -204,12 +204,12 @@ Public Class SwitchScript
         Dim accessibleScripList As Schema.View.SwitchScriptAssociation = New Schema.View.SwitchScriptAssociation()
 
         sqlHelper.AddRawSQLText("UPDATE [" & assignmentRow.TableName & "] SET ")
-        sqlHelper.AddRawSQLText(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID).ToString() & " = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
+        sqlHelper.AddRawSQLText(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID).ToString() & " = ")
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
         sqlHelper.AddRawSQLText(" ," & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder).ToString() & " = ")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
-        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID) & " = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
+        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID) & " = ")
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -253,9 +253,9 @@ Public Class SwitchScript
         ' script GUID, exec order, table key value. Any other order puts the values in the wrong
         ' columns.
         sqlHelper.AddRawSQLText("INSERT INTO " & assignmentRow.TableName & " VALUES (")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), Guid.NewGuid(), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID), Guid.NewGuid(), DbType.Guid)
         sqlHelper.AddRawSQLText(",")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), tmpScriptGuid, DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID), tmpScriptGuid, DbType.Guid)
         sqlHelper.AddRawSQLText(",")
         ' The exec order comes from the caller's row (the script row has none).
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
@@ -278,9 +278,9 @@ Public Class SwitchScript
         Dim assignmentRow As Schema.SwitchScriptTableAssoc = New Schema.SwitchScriptTableAssoc()
 
         sqlHelper.AddRawSQLText("DELETE FROM " & assignmentRow.TableName)
-        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID))
+        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -301,7 +301,7 @@ Public Class SwitchScript
 
         sqlHelper.AddRawSQLText(" SELECT Count(*) FROM " & scriptRow.TableName)
         sqlHelper.AddRawSQLText(" JOIN " & assignmentRow.TableName & " ON " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, True))
-        sqlHelper.AddRawSQLText(" = " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, True))
+        sqlHelper.AddRawSQLText(" = " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, True))
         sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name, True))
         sqlHelper.AddRawSQLText(" = ")
         sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name), ScriptName, DbType.String)
@@ -550,10 +550,10 @@ Public Class SwitchScript
         Dim OrclConn As System.Data.Common.DbConnection = daoHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, False))
+        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, False))
         sqlText.AddRawSQLText(" FROM " & scriptRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddRawSQLText(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, False))
+        sqlText.AddRawSQLText(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, False))
         sqlText.AddRawSQLText(" IN ")
         sqlText.AddRawSQLText(" (" & sscript & ")")
 
@@ -563,7 +563,7 @@ Public Class SwitchScript
 
         If ds.Tables.Count > 0 Then
             For Each dr As DataRow In ds.Tables(0).Rows
-                runList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, False)).ToString()))
+                runList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, False)).ToString()))
             Next
         End If
         Return runList

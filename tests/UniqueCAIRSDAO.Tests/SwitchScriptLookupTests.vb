@@ -4,7 +4,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' The switch script lookups through the in-process dispatcher: a script is found by the table it
 ''' is for (RelatedCAIRSTable), its switch type and its row state (DataRowState), and the scripts to
-''' run for a switch are the public ones of that table, type and row state.
+''' run for a switch are the public ones of that table, type and row state; the association update
+''' rewrites or removes assignments by their GUID.
 ''' </summary>
 Public Class SwitchScriptLookupTests
     Implements IClassFixture(Of DaoTestDatabase)
@@ -15,7 +16,7 @@ Public Class SwitchScriptLookupTests
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings",
-                        "SwitchSoftwareLoad", "ResourceManagerMain", "TDMToVoipAssociationMain", "Switch", "SwitchScriptMain", "SwitchScriptParameter")
+                        "SwitchSoftwareLoad", "ResourceManagerMain", "TDMToVoipAssociationMain", "Switch", "SwitchScriptMain", "SwitchScriptParameter", "SwitchScriptTableAssoc")
     End Sub
 
     <Fact>
@@ -50,6 +51,30 @@ Public Class SwitchScriptLookupTests
 
         Assert.Null(ms.Exception)
         Assert.Equal(New List(Of Guid) From {script}, DirectCast(ms.HashTable("ScriptRunList"), List(Of Guid)))
+    End Sub
+
+    <Fact>
+    Public Sub TheAssociationUpdateReordersAndRemovesAssignments()
+        Dim script As Guid = AddScript("Assigned Script", "SetButton", 2, 2, True)
+        Dim kept As Guid = Guid.NewGuid, removed As Guid = Guid.NewGuid
+        For Each assignment As Guid In {kept, removed}
+            Sql("INSERT INTO SwitchScriptTableAssoc (GUID, ScriptGUID, WorkOrderRunTime, ExecOrder) VALUES ('" & assignment.ToString & "', '" & script.ToString & "', 1, 1)")
+        Next
+        Dim checkedRows As New DataTable
+        checkedRows.Columns.Add("GUID", GetType(Guid))
+        checkedRows.Columns.Add("ScriptAssocGUID", GetType(Guid))
+        checkedRows.Columns.Add("IsAssigned", GetType(Boolean))
+        checkedRows.Columns.Add("ExecOrder", GetType(Byte))
+        checkedRows.Rows.Add(script, kept, True, 5)
+        checkedRows.Rows.Add(script, removed, False, 1)
+
+        Dim ms As New ModelState("SwitchScript.ScriptAssoc.UPDATE")
+        ms.HashTable("DataTable") = checkedRows
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Assert.Equal(5, CInt(Sql("SELECT ExecOrder FROM SwitchScriptTableAssoc WHERE GUID = '" & kept.ToString & "'")))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM SwitchScriptTableAssoc WHERE GUID = '" & removed.ToString & "'")))
     End Sub
 
     Private Function AddScript(name As String, table As String, switchType As Integer, rowState As Integer, isPublic As Boolean) As Guid

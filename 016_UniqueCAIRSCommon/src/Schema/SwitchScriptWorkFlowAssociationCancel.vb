@@ -206,9 +206,7 @@ Namespace Schema
             ScriptGUID
             WorkOrderRuntime
             RunFromWorkCenterGUID
-            ParentScriptGUID
             ExecOrder
-            ScriptAssignmentGUID
             TableKeyValue
         End Enum
     End Class
