@@ -121,8 +121,6 @@ Namespace Schema
         Public Enum Fields
             ScriptGUID
             CodeBody
-            GUID
-            UID
         End Enum
     End Class
 
