@@ -102,13 +102,13 @@ Public Class SwitchScript
         Dim sqlTextHelperParam As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelperParam)
 
 
-        sqlTextHelperParam.AddRawSQLText("SELECT " & swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID) & ",")
-        sqlTextHelperParam.AddRawSQLText(swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName))
+        sqlTextHelperParam.AddRawSQLText("SELECT " & swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.GUID) & ",")
+        sqlTextHelperParam.AddRawSQLText(swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.Script_Name))
 
         sqlTextHelperParam.AddRawSQLText(" FROM " & swScriptRowParam.TableName)
 
         sqlTextHelperParam.AddRawSQLText(" WHERE ")
-        sqlTextHelperParam.AddSQLExpression("Enabled", "=", True, DbType.Boolean)
+        sqlTextHelperParam.AddSQLExpression(swScriptRowParam.Fn(Schema.SwitchScriptMain.Fields.IsPublic), "=", True, DbType.Boolean)
         daParam.SelectCommand = sqlTextHelperParam.BuildDbCommand()
         daParam.SelectCommand.Connection = OrclConn
         daParam.Fill(resultsDSp)
@@ -121,7 +121,7 @@ Public Class SwitchScript
         Dim displayHelper As DisplayBuilderHelper = New DisplayBuilderHelper()
         ' Values above 255 make CByte throw an OverflowException.
         Dim switchTypeID As Byte = CByte(p_modelState.HashTable("SwitchType"))
-        Dim searchItem As Utilities.Search.Item = New Utilities.Search.Item(Schema.SwitchScriptMain.Fields.SwitchTypeID.ToString(), "=", switchTypeID, DbType.Byte, "")
+        Dim searchItem As Utilities.Search.Item = New Utilities.Search.Item(Schema.SwitchScriptMain.Fields.SwitchType.ToString(), "=", switchTypeID, DbType.Byte, "")
 
         Dim dsDisplay As DataSet = displayHelper.BuildDisplayDataByUserPrivileges("SwitchScriptAssoc.List", m_UserPrivs, searchItem)
         p_modelState.HashTable("DataSet") = dsDisplay
@@ -196,7 +196,7 @@ Public Class SwitchScript
 
     ''' <summary>
     ''' Changes only the parent script and exec order of the assignment found by
-    ''' ScriptAssignmentGUID. The table key value is left as it is.
+    ''' its GUID. The table key value is left as it is.
     ''' </summary>
     Private Overloads Function createUpdateCommand(daoHelper As DAOHelper, dr As DataRow) As DbCommand
         Dim sqlHelper As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
@@ -204,12 +204,12 @@ Public Class SwitchScript
         Dim accessibleScripList As Schema.View.SwitchScriptAssociation = New Schema.View.SwitchScriptAssociation()
 
         sqlHelper.AddRawSQLText("UPDATE [" & assignmentRow.TableName & "] SET ")
-        sqlHelper.AddRawSQLText(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID).ToString() & " = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
+        sqlHelper.AddRawSQLText(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID).ToString() & " = ")
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
         sqlHelper.AddRawSQLText(" ," & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder).ToString() & " = ")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
-        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID) & " = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
+        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID) & " = ")
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -233,20 +233,18 @@ Public Class SwitchScript
         Dim tmpDs As DataSet
         Dim tmpScriptGuid As Guid
         Dim tmpScriptFname As String
-        Dim tmpExecOrder As Integer
 
 
         sqlHelper.AddRawSQLText(" SELECT * FROM " & scriptRow.TableName)
-        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, True))
+        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, True))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.GUID)), DbType.Guid)
         tmpDs = daoHelper.DB.ExecuteDataSet(sqlHelper.BuildDbCommand())
         ' Zero matches and duplicate matches both stop the assignment, so an insert is never built
         ' against an ambiguous script.
         If tmpDs.Tables(0).Rows.Count <> 1 Then Throw New Exception("Can't find Script entry")
-        tmpScriptGuid = CType(tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID)), Guid)
-        tmpScriptFname = tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName)).ToString()
-        tmpExecOrder = CInt(tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ExecOrder)))
+        tmpScriptGuid = CType(tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID)), Guid)
+        tmpScriptFname = tmpDs.Tables(0).Rows(0)(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name)).ToString()
         ' The builder is reused, so the SELECT text and its parameter must be cleared before the
         ' INSERT is built.
         sqlHelper.Reset()
@@ -255,11 +253,11 @@ Public Class SwitchScript
         ' script GUID, exec order, table key value. Any other order puts the values in the wrong
         ' columns.
         sqlHelper.AddRawSQLText("INSERT INTO " & assignmentRow.TableName & " VALUES (")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), Guid.NewGuid(), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID), Guid.NewGuid(), DbType.Guid)
         sqlHelper.AddRawSQLText(",")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID), tmpScriptGuid, DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID), tmpScriptGuid, DbType.Guid)
         sqlHelper.AddRawSQLText(",")
-        ' The exec order comes from the caller's row, not from the script's default read above.
+        ' The exec order comes from the caller's row (the script row has none).
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ExecOrder), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ExecOrder)), DbType.Byte)
         sqlHelper.AddRawSQLText(",")
         sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.TableKeyValue), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.KeyValue)), DbType.Guid)
@@ -280,9 +278,9 @@ Public Class SwitchScript
         Dim assignmentRow As Schema.SwitchScriptTableAssoc = New Schema.SwitchScriptTableAssoc()
 
         sqlHelper.AddRawSQLText("DELETE FROM " & assignmentRow.TableName)
-        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID))
+        sqlHelper.AddRawSQLText(" WHERE " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptAssignmentGUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
+        sqlHelper.AddSQLParameter(assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.GUID), dr(accessibleScripList.Fn(Schema.View.SwitchScriptAssociation.Fields.ScriptAssocGUID)), DbType.Guid)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -302,11 +300,11 @@ Public Class SwitchScript
         Dim assignmentRow As Schema.SwitchScriptTableAssoc = New Schema.SwitchScriptTableAssoc()
 
         sqlHelper.AddRawSQLText(" SELECT Count(*) FROM " & scriptRow.TableName)
-        sqlHelper.AddRawSQLText(" JOIN " & assignmentRow.TableName & " ON " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, True))
-        sqlHelper.AddRawSQLText(" = " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, True))
-        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName, True))
+        sqlHelper.AddRawSQLText(" JOIN " & assignmentRow.TableName & " ON " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, True))
+        sqlHelper.AddRawSQLText(" = " & assignmentRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, True))
+        sqlHelper.AddRawSQLText(" WHERE " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name, True))
         sqlHelper.AddRawSQLText(" = ")
-        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName), ScriptName, DbType.String)
+        sqlHelper.AddSQLParameter(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name), ScriptName, DbType.String)
 
         Return sqlHelper.BuildDbCommand()
     End Function
@@ -437,14 +435,13 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptMain.Fields.ScriptGUID.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.ScriptFileName.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.ExecOrder.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.RelatedFieldName.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.SwitchTypeID.ToString() & "]")
+        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptMain.Fields.GUID.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.Script_Name.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptMain.Fields.SwitchType.ToString() & "]")
 
         sqlText.AddRawSQLText(" FROM SwitchScriptMain WHERE ")
-        sqlText.AddSQLExpression(Schema.SwitchScriptMain.Fields.ScriptGUID.ToString(), "=", scriptGuid, DbType.Guid)
+        sqlText.AddSQLExpression(Schema.SwitchScriptMain.Fields.GUID.ToString(), "=", scriptGuid, DbType.Guid)
         Dim returnDs As DataSet = sqlHelper.DB.ExecuteDataSet(sqlText.BuildDbCommand())
         Dim returnDt As DataTable = returnDs.Tables(0)
 
@@ -454,7 +451,7 @@ Public Class SwitchScript
     End Function
 
     ''' <summary>
-    ''' Parameters are returned in ParameterOrderInScript order, which is the order the script
+    ''' Parameters are returned in SortPosition order, which is the order the script
     ''' expects them.
     ''' </summary>
     Private Function GetScriptParameters(scriptGuid As Guid) As DataTable
@@ -464,20 +461,17 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptParameter.Fields.Name.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ParameterType.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.FieldSize.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ValueIfNULL.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.RelatedField.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.Direction.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ParameterGUID.ToString() & "], [")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.ReadOnly.ToString() & "],")
-        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.AllowDBNull.ToString())
+        sqlText.AddRawSQLText("SELECT [" & Schema.SwitchScriptParameter.Fields.Parameter_Name.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.Data_Type.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.DefaultValue.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField.ToString() & "], [")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.IsByRef.ToString() & "],")
+        sqlText.AddRawSQLText(Schema.SwitchScriptParameter.Fields.IsOptional.ToString())
 
 
         sqlText.AddRawSQLText(" FROM SwitchScriptParameter WHERE ")
         sqlText.AddSQLExpression(Schema.SwitchScriptParameter.Fields.ScriptGUID.ToString(), "=", scriptGuid, DbType.Guid)
-        sqlText.AddRawSQLText(" ORDER BY " & Schema.SwitchScriptParameter.Fields.ParameterOrderInScript.ToString())
+        sqlText.AddRawSQLText(" ORDER BY " & Schema.SwitchScriptParameter.Fields.SortPosition.ToString())
 
         Dim returnDs As DataSet = sqlHelper.DB.ExecuteDataSet(sqlText.BuildDbCommand())
         Dim returnDt As DataTable = returnDs.Tables(0)
@@ -556,10 +550,10 @@ Public Class SwitchScript
         Dim OrclConn As System.Data.Common.DbConnection = daoHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, False))
+        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, False))
         sqlText.AddRawSQLText(" FROM " & scriptRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddRawSQLText(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, False))
+        sqlText.AddRawSQLText(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, False))
         sqlText.AddRawSQLText(" IN ")
         sqlText.AddRawSQLText(" (" & sscript & ")")
 
@@ -569,15 +563,15 @@ Public Class SwitchScript
 
         If ds.Tables.Count > 0 Then
             For Each dr As DataRow In ds.Tables(0).Rows
-                runList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ParentScriptGUID, False)).ToString()))
+                runList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptTableAssoc.Fields.ScriptGUID, False)).ToString()))
             Next
         End If
         Return runList
     End Function
 
     ''' <summary>
-    ''' Only enabled scripts for this table, switch type and row state are returned. SwitchTypeID
-    ''' and RowState are compared as Int32 here.
+    ''' Only enabled (public) scripts for this table, switch type and row state are returned. SwitchType
+    ''' and DataRowState are compared as Int32 here.
     ''' </summary>
     Private Function GetPossibleScriptList(tableName As String, switchType As Unique.DTO.Table.Switch.SwitchType, rowState As SwitchScriptTableAssoc.DataRowState) As List(Of Guid)
         Dim daoHelper As DAOHelper = New DAOHelper()
@@ -591,23 +585,23 @@ Public Class SwitchScript
         Dim OrclConn As System.Data.Common.DbConnection = daoHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False))
+        sqlText.AddRawSQLText("SELECT " & scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False))
         sqlText.AddRawSQLText(" FROM " & scriptRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.RelatedTableName, False), "=", tableName, DbType.String)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable, False), "=", tableName, DbType.String)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.SwitchTypeID, False), "=", switchType, DbType.Int32)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.SwitchType, False), "=", switchType, DbType.Int32)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.RowState, False), "=", rowState, DbType.Int32)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.DataRowState, False), "=", rowState, DbType.Int32)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.Enabled, False), "=", True, DbType.Boolean)
+        sqlText.AddSQLExpression(scriptRow.Fn(Schema.SwitchScriptMain.Fields.IsPublic, False), "=", True, DbType.Boolean)
         daHelper.SelectCommand = sqlText.BuildDbCommand()
         daHelper.SelectCommand.Connection = OrclConn
         daHelper.Fill(ds)
 
         If ds.Tables.Count > 0 Then
             For Each dr As DataRow In ds.Tables(0).Rows
-                possibleScriptList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False)).ToString()))
+                possibleScriptList.Add(New Guid(dr(scriptRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False)).ToString()))
             Next
         End If
         Return possibleScriptList
@@ -615,7 +609,7 @@ Public Class SwitchScript
 
     ''' <summary>
     ''' Works on dsDisplay.Tables(0) only, in two passes. The first pass marks existing columns
-    ''' whose name equals a parameter's RelatedField as required and attaches the parameter name.
+    ''' whose name equals a parameter's RelatedCAIRSField as required and attaches the parameter name.
     ''' The second pass adds a String column for each parameter that has no display column yet.
     ''' </summary>
     Private Sub AddRequiredFieldsAndParameterNamesToDisplay(dsDisplay As DataSet, scriptList As List(Of Guid), modelState As Utilities.ModelState)
@@ -627,8 +621,8 @@ Public Class SwitchScript
 
         If parameterTable.Rows.Count > 0 Then
             For Each aRow As DataRow In parameterTable.Rows
-                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedField, False)).ToString()
-                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString()
+                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField, False)).ToString()
+                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString()
                 For Each column As DataColumn In dsDisplay.Tables(0).Columns
 
                     If paramName = column.ColumnName Then
@@ -638,9 +632,9 @@ Public Class SwitchScript
                 Next
             Next
             For Each aRow As DataRow In parameterTable.Rows
-                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedField, False)).ToString()
-                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString()
-                ' A parameter with a blank RelatedField is shown under a column named after the
+                Dim paramName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField, False)).ToString()
+                Dim parNName As String = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString()
+                ' A parameter with a blank RelatedCAIRSField is shown under a column named after the
                 ' parameter itself.
                 If paramName = "" Then
                     If ColumnExistsWithParameterName(dsDisplay.Tables(0), parNName) Then Exit For
@@ -650,10 +644,10 @@ Public Class SwitchScript
                     dColumn = New DataColumn(paramName, GetType(System.String))
 
                     dsDisplay.Tables(0).Columns.Add(dColumn)
-                    Display.Properties.ParameterName(dColumn) = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString()
-                    ' AllowDBNull is read through its string form, so it must hold "True" or
+                    Display.Properties.ParameterName(dColumn) = aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString()
+                    ' IsOptional is read through its string form, so it must hold "True" or
                     ' "False".
-                    If Not CBool(aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.AllowDBNull, False)).ToString()) Then
+                    If Not CBool(aRow(scriptparameterRow.Fn(Schema.SwitchScriptParameter.Fields.IsOptional, False)).ToString()) Then
                         Display.Properties.ColumnRequired(dColumn) = True
                     End If
                 End If
@@ -685,7 +679,7 @@ Public Class SwitchScript
 
     ''' <summary>
     ''' Returns the parameters of all given scripts in one table. The table is ordered by
-    ''' ParameterOrderInScript across every script, not grouped per script. The GUIDs are placed
+    ''' SortPosition across every script, not grouped per script. The GUIDs are placed
     ''' directly into the IN list text.
     ''' </summary>
     Public Function GetSwitchScriptParameterFieldsAndNames(switchScriptGuid As List(Of Guid)) As DataTable
@@ -706,18 +700,16 @@ Public Class SwitchScript
 
 
         sqlText.AddRawSQLText("SELECT " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.Name, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.AllowDBNull, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.FieldSize, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ValueIfNULL, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ScriptXMLQueryData, False))
-        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedField, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.IsOptional, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.DefaultValue, False))
+        sqlText.AddRawSQLText(", " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField, False))
         sqlText.AddRawSQLText(" FROM " & parameterRow.TableName)
 
         sqlText.AddRawSQLText(" WHERE ")
         sqlText.AddRawSQLText(parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False))
         sqlText.AddRawSQLText(" IN (" & sscript & ")")
-        sqlText.AddRawSQLText(" ORDER BY " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.ParameterOrderInScript, False))
+        sqlText.AddRawSQLText(" ORDER BY " & parameterRow.Fn(Schema.SwitchScriptParameter.Fields.SortPosition, False))
 
         daHelper.SelectCommand = sqlText.BuildDbCommand()
         daHelper.SelectCommand.Connection = OrclConn
@@ -736,10 +728,10 @@ Public Class SwitchScript
         Dim OrclConn As DbConnection = sqlHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(sqlHelper)
 
-        sqlText.AddRawSQLText("SELECT " & SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedTableName, False))
+        sqlText.AddRawSQLText("SELECT " & SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable, False))
         sqlText.AddRawSQLText(" FROM " & SwitchScriptMainRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False), "=", scriptGUID, DbType.Guid)
+        sqlText.AddSQLExpression(SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False), "=", scriptGUID, DbType.Guid)
         Return CType(sqlHelper.DB.ExecuteScalar(sqlText.BuildDbCommand()), String).ToString()
     End Function
 
@@ -760,21 +752,21 @@ Public Class SwitchScript
         Dim OrclConn As System.Data.Common.DbConnection = daoHelper.DB.CreateConnection()
         Dim sqlText As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
-        sqlText.AddRawSQLText("SELECT " & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False) & "," & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptFileName, False))
+        sqlText.AddRawSQLText("SELECT " & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False) & "," & scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.Script_Name, False))
         sqlText.AddRawSQLText(" FROM " & scriptMainRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
-        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedTableName, False), "=", tableName, DbType.String)
+        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RelatedCAIRSTable, False), "=", tableName, DbType.String)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.SwitchTypeID, False), "=", switchTypeId, DbType.Byte)
+        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.SwitchType, False), "=", switchTypeId, DbType.Byte)
         sqlText.AddRawSQLText(" AND ")
-        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.RowState, False), "=", rowSt, DbType.Byte)
+        sqlText.AddSQLExpression(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.DataRowState, False), "=", rowSt, DbType.Byte)
 
         daHelper.SelectCommand = sqlText.BuildDbCommand()
         daHelper.SelectCommand.Connection = OrclConn
         daHelper.Fill(resultsDSn)
         Dim scriptGuid As Guid
         If resultsDSn.Tables(0).Rows.Count > 0 Then
-            scriptGuid = New Guid(resultsDSn.Tables(0).Rows(0)(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.ScriptGUID, False)).ToString())
+            scriptGuid = New Guid(resultsDSn.Tables(0).Rows(0)(scriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False)).ToString())
         End If
         modState.HashTable.Add("ScriptGUID", scriptGuid)
     End Sub
@@ -1009,7 +1001,7 @@ Public Class SwitchScript
             Dim tempCairsParameters() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "'")
             For cairsParamIndex As Integer = 0 To tempCairsParameters.Length - 1
                 Dim cairsParam = tempCairsParameters(cairsParamIndex)
-                Dim importedParams() As DataRow = importDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False) & "='" & cairsParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString() & "'")
+                Dim importedParams() As DataRow = importDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False) & "='" & cairsParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString() & "'")
                 If importedParams.Length = 0 Then
                     cairsParam.Delete()
                 End If
@@ -1022,7 +1014,7 @@ Public Class SwitchScript
             Dim tempParameters() As DataRow = importDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "'")
             For j = 0 To tempParameters.Length - 1
                 Dim tempParameter As DataRow = tempParameters(j)
-                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False) & "='" & tempParameter(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString() & "'")
+                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False) & "='" & tempParameter(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString() & "'")
                 ' Imported parameters with no stored match are left for the add pass below.
                 If cairsParams.Length > 0 Then
                     If CompareScriptParamsRow(tempParameter, cairsParams(0)) = False Then
@@ -1035,7 +1027,7 @@ Public Class SwitchScript
             'add new rows
             For paramIndex As Integer = 0 To tempParameters.Length - 1
                 Dim tempParam = tempParameters(paramIndex)
-                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False) & "='" & tempParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Name, False)).ToString() & "'")
+                Dim cairsParams() As DataRow = cairsDataTable.Select(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID, False) & "='" & tempScriptGuid.ToString() & "' AND " & scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False) & "='" & tempParam(scriptParameter.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name, False)).ToString() & "'")
                 If cairsParams.Length = 0 Then
                     Dim newRow As DataRow = cairsDataTable.NewRow()
                     UpdateScriptParamsRow(tempParam, newRow)
