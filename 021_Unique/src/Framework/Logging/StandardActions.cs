@@ -14,9 +14,10 @@ namespace Unique.Framework.Logging
     {
         /// <summary>
         /// Stores the message under the action (actionKey) and the system it came from (source),
-        /// with the details and the exception text if any. The entry type reaches only the event
-        /// log, which is written when the database insert fails; eventId is kept by neither (the
-        /// table has no column for it and EventLogWriter writes no id).
+        /// with the details and the exception text if any. With no details, the entry's description
+        /// is its entry type (as ExceptionLogHelper writes it; the column takes no null). The event
+        /// log is written when the database insert fails; eventId is kept by neither (the table has
+        /// no column for it and EventLogWriter writes no id).
         /// </summary>
         public static LogResult LogServiceMessage(string message, string actionKey,
             EventLogEntryType eventType = EventLogEntryType.Information, string source = "cairs.net",
@@ -31,7 +32,7 @@ namespace Unique.Framework.Logging
                     System = source,
                     Action = actionKey,
                     Message = message,
-                    Description = details,
+                    Description = details ?? eventType.ToString(),
                     FullException = ex?.ToString()
                 };
                 CommonTableQuery<ServiceExceptionLog.DTOBasic>.Insert(entry);
