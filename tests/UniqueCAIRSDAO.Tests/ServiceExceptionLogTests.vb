@@ -14,7 +14,7 @@ Public Class ServiceExceptionLogTests
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
-                        "CustomerCodeBilledAssignmentAssoc", "BilledAssignment", "ServiceExceptionLog")
+                        "CustomerCodeBilledAssignmentAssoc", "BilledAssignment", "ServiceExceptionLog", "SecurityMonitor")
         ' As the creator (003) makes it: the schema's required Description takes no null.
         DaoTestDatabase.Execute(db.ConnectionString, "ALTER TABLE ServiceExceptionLog ALTER COLUMN Description nvarchar(max) NOT NULL")
     End Sub
@@ -37,9 +37,16 @@ Public Class ServiceExceptionLogTests
 
         Dim list As New ModelState("ServiceExceptionLog.LIST")
         WinServiceController.TransferControl(list, True, False)
-        Dim logged As DataRow = DirectCast(list.HashTable("DataSet"), DataSet).Tables(0).Rows.Cast(Of DataRow).Single()
+        Dim logged As DataRow = DirectCast(list.HashTable("DataSet"), DataSet).Tables(0).Rows.Cast(Of DataRow).Single(Function(r) CStr(r("Message")).StartsWith("Unable to update related records"))
         Assert.Equal("cairs.net", logged("System"))
-        Assert.StartsWith("Unable to update related records", CStr(logged("Message")))
+    End Sub
+
+    <Fact>
+    Public Sub HeartbeatWithoutClientNameLogsAnError()
+        ' The missing name is logged before the handler refuses the new, unauthorized user.
+        Record.Exception(Sub() WinServiceController.TransferControl(New ModelState("Maintenance.UpdateOrAddNewRecordForHeartbeat"), True, False))
+
+        Assert.Equal("Error", DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT Description FROM ServiceExceptionLog WHERE Action = 'Maintenance.UpdateOrAddNewRecordForHeartbeat'"))
     End Sub
 
 End Class

@@ -50,7 +50,7 @@ Public Class ExceptionLogHelper
         ' characters of the method name are kept.
         p_ModelState.HashTable(Sch.Fn(ServiceExceptionLog.Fields.System, False)) = Left(ErrorCausedByMethod, 50)
         p_ModelState.HashTable(Sch.Fn(ServiceExceptionLog.Fields.Message, False)) = exServer.Message
-        p_ModelState.HashTable(Sch.Fn(ServiceExceptionLog.Fields.Description, False)) = EventLogEntryType.Error
+        p_ModelState.HashTable(Sch.Fn(ServiceExceptionLog.Fields.Description, False)) = EventLogEntryType.Error.ToString
         p_ModelState.HashTable(Sch.Fn(ServiceExceptionLog.Fields.FullException, False)) = exServer.ToString
         ' Overloads without an action key pass String.Empty here, which is stored as
         ' "(undefined)".
