@@ -3,7 +3,7 @@ Imports WindowsServiceController
 
 ''' <summary>
 ''' A handler's failure is written to the service exception log (Framework.Logging.StandardActions),
-''' which the client's Service Exception Log list reads.
+''' which the client's Service Exception Log list reads; ExceptionLogHelper's entry names its type.
 ''' </summary>
 Public Class ServiceExceptionLogTests
     Implements IClassFixture(Of DaoTestDatabase)
