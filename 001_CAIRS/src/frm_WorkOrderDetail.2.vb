@@ -289,7 +289,7 @@ Partial Public Class frm_WorkOrderDetail
         Dim dtWorkflowMain As DataTable = CType(p_modelState.HashTable("WorkFlowMainTable"), DataTable)
         ' Reads only the first workflow row. A value of zero or less keeps the current
         ' m_DaysToComplete; for example, 0 leaves the default of 7.
-        Dim DaysToComplete As Integer = CType(dtWorkflowMain.Rows(0)(Schema.WorkFlowMain.Fields.DaysToComplete.ToString), Integer)
+        Dim DaysToComplete As Integer = CType(dtWorkflowMain.Rows(0)(Schema.WorkFlowMain.Fields.DaysToCompletion.ToString), Integer)
         If DaysToComplete > 0 Then m_DaysToComplete = DaysToComplete
 
         m_dsWorkOrder = CType(p_modelState.HashTable("DataSet"), DataSet)

@@ -261,7 +261,7 @@ Public Class DropDowns
                        View.WorkOrderListView.ViewNameShared & "." & View.WorkOrderListView.Fields.WorkFlowGUID.ToString,
                        View.WorkOrderMainWorkCenter.ViewNameShared & "." & "WorkFlowGUID"
                        Dim wf As New Schema.WorkFlowMain
-                       BuildDbDropDown(dCol.ColumnName, wf.TableName, Schema.WorkFlowMain.Fields.GUID.ToString, Schema.WorkFlowMain.Fields.WorkFlowName.ToString)
+                       BuildDbDropDown(dCol.ColumnName, wf.TableName, Schema.WorkFlowMain.Fields.GUID.ToString, Schema.WorkFlowMain.Fields.WorkFlow_Name.ToString)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        dCol.Caption = "Work Flow"
                        hasDto = True
@@ -1836,7 +1836,7 @@ Public Class DropDowns
            Dim dataAdapter As System.Data.Common.DbDataAdapter = m_daoHelper.DB.GetDataAdapter()
            Dim ddName As String
            sqlBuilder.AddRawSQLText("SELECT " & wf.Fn(Schema.WorkFlowMain.Fields.GUID) & " as ValueKEY, ")
-           sqlBuilder.AddRawSQLText(wf.Fn(Schema.WorkFlowMain.Fields.WorkFlowName) & " as DataVALUE")
+           sqlBuilder.AddRawSQLText(wf.Fn(Schema.WorkFlowMain.Fields.WorkFlow_Name) & " as DataVALUE")
            sqlBuilder.AddRawSQLText(" FROM " & wf.TableName)
            sqlBuilder.AddRawSQLText(" WHERE ")
            ' Only non-custom workflows are offered.

@@ -400,7 +400,7 @@ Public Class WorkFlowMain
         ' The column is found by the enum member's name, not through Fn, so this relies on the two
         ' being the same. A missing row throws on Rows(0), and a NULL value throws
         ' InvalidCastException.
-        Dim dayToComplete As Integer = CType(wfM.Rows(0).Item(Common.Schema.WorkFlowMain.Fields.DaysToComplete.ToString), Integer)
+        Dim dayToComplete As Integer = CType(wfM.Rows(0).Item(Common.Schema.WorkFlowMain.Fields.DaysToCompletion.ToString), Integer)
 
         p_ModelState.HashTable("DaysToCompletion") = dayToComplete
     End Sub
@@ -417,7 +417,7 @@ Public Class WorkFlowMain
             .GUID = CType(dtWorkFlow.Rows(0).Item(wf.Fn(Common.Schema.WorkFlowMain.Fields.GUID)), Guid)
             m_WorkFlow.WorkFlow_Name = CStr(dtWorkFlow.Rows(0).Item(wf.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name)))
             m_WorkFlow.IsTroubleWorkFlow = CBool(dtWorkFlow.Rows(0).Item(wf.Fn(Common.Schema.WorkFlowMain.Fields.IsTroubleWorkFlow)))
-            m_WorkFlow.DaysToCompletion = CInt(dtWorkFlow.Rows(0).Item(wf.Fn(Common.Schema.WorkFlowMain.Fields.DaysToComplete)))
+            m_WorkFlow.DaysToCompletion = CInt(dtWorkFlow.Rows(0).Item(wf.Fn(Common.Schema.WorkFlowMain.Fields.DaysToCompletion)))
         End With
     End Sub
     Private Function GetWorkFlowMain(ByVal p_GUID As Guid) As DataTable
@@ -914,7 +914,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddRawSQLText(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.IsTroubleWorkFlow))
         dah.AddCommaToSQLText()
-        dah.AddRawSQLText(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToComplete) & ") VALUES (")
+        dah.AddRawSQLText(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToCompletion) & ") VALUES (")
         dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.GUID), p_workFlow.GUID, DbType.Guid)
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name), p_workFlow.WorkFlow_Name, DbType.String)
@@ -923,7 +923,7 @@ Public Class WorkFlowMain
         dah.AddCommaToSQLText()
         dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.IsTroubleWorkFlow), p_workFlow.IsTroubleWorkFlow, DbType.Boolean)
         dah.AddCommaToSQLText()
-        dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToComplete), p_workFlow.DaysToCompletion, DbType.Int32)
+        dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToCompletion), p_workFlow.DaysToCompletion, DbType.Int32)
         dah.AddRawSQLText(")")
         Dim myCmd = dah.BuildDbCommand(True)
 
@@ -946,8 +946,8 @@ Public Class WorkFlowMain
         dah.AddRawSQLText(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name) & " = ")
         dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.WorkFlow_Name), p_workFlow.WorkFlow_Name, DbType.String)
         dah.AddCommaToSQLText()
-        dah.AddRawSQLText(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToComplete) & " = ")
-        dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToComplete), p_workFlow.DaysToCompletion, DbType.Int32)
+        dah.AddRawSQLText(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToCompletion) & " = ")
+        dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.DaysToCompletion), p_workFlow.DaysToCompletion, DbType.Int32)
         dah.AddRawSQLText(" WHERE " & mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.GUID, True) & " = ")
         dah.AddSQLParameter(mySchemaWorkFlow.Fn(Common.Schema.WorkFlowMain.Fields.GUID), p_workFlow.GUID, DbType.Guid)
         Dim myCmd = dah.BuildDbCommand(True)

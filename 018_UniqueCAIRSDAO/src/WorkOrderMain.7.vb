@@ -319,11 +319,11 @@ Partial Public Class WorkOrderMain
     Private Function GetWorkFlow_DaysToCompletion(ByVal p_daoHelper As DAOHelper,
             ByVal WorkFlowGuid As Guid) As Integer
 
-        ' Returns EstimatedMinutesToComplete exactly as stored; no unit conversion is done
+        ' Returns DaysToCompletion exactly as stored; no unit conversion is done
         ' here.
         GetWorkFlow_DaysToCompletion = CInt(ExecuteScalarByRecord(p_daoHelper,
                                               "WorkFlowMain",
-                                              Unique.CAIRS.Common.Schema.WorkFlowMain.Fields.EstimatedMinutesToComplete.ToString,
+                                              Unique.CAIRS.Common.Schema.WorkFlowMain.Fields.DaysToCompletion.ToString,
                                               WorkFlowGuid,
                                               "GUID", False))
     End Function

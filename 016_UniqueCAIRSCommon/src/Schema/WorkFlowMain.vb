@@ -139,9 +139,6 @@ Namespace Schema
             Disabled
             IsTroubleWorkFlow
             DaysToCompletion
-            DaysToComplete
-            EstimatedMinutesToComplete
-            WorkFlowName
             IsCustomWorkflow
         End Enum
     End Class
