@@ -18,8 +18,8 @@ Public Class frmAddMoreControlNumbers
         ' The column names must be resolved before BuildTCODropdownContent, because the loop below
         ' and the InitializeLayout handler fired by DataBind both use m_TCO and m_Qty.
         m_schTM = New Schema.TCOMain
-        m_TCO = m_schTM.Fn(Schema.TCOMain.Fields.TCO, False)
-        m_Qty = m_schTM.Fn(Schema.TCOMain.Fields.Qty, False)
+        m_TCO = m_schTM.Fn(Schema.TCOMain.Fields.Telephone_Control_Officer_Group, False)
+        m_Qty = m_schTM.Fn(Schema.TCOMain.Fields.Control_Number_Qty_Requested, False)
 
         ' Clears the designer's default of 10, so Create reports a missing quantity until a group
         ' is picked or a value is typed.
@@ -48,7 +48,7 @@ Public Class frmAddMoreControlNumbers
         Next
 
         uddTCO.DataSource = table
-        uddTCO.ValueMember = m_schTM.Fn(Schema.TCOMain.Fields.TCOGUID, False)
+        uddTCO.ValueMember = m_schTM.Fn(Schema.TCOMain.Fields.GUID, False)
         uddTCO.DisplayMember = m_TCO
         uddTCO.DataBind()
 
@@ -67,7 +67,7 @@ Public Class frmAddMoreControlNumbers
             ' Every column key named here must exist in the dropdown data.
             .Columns(m_TCO).Header.VisiblePosition = 0
             .Columns(m_Qty).Header.VisiblePosition = 1
-            .Columns(m_schTM.Fn(Schema.TCOMain.Fields.TCOGUID, False)).Hidden = True
+            .Columns(m_schTM.Fn(Schema.TCOMain.Fields.GUID, False)).Hidden = True
             .Columns(m_schTM.Fn(Schema.TCOMain.Fields.Proj, False)).Hidden = True
             .Columns(m_schTM.Fn(Schema.TCOMain.Fields.Crit, False)).Hidden = True
             .Columns(m_schTM.Fn(Schema.TCOMain.Fields.Contr, False)).Hidden = True
@@ -126,9 +126,9 @@ Public Class frmAddMoreControlNumbers
         If uddTCO.SelectedRow.Index > -1 AndAlso CInt(utxtNumCtrlNumAdd.Value) > 0 Then
             Dim m As ModelState
             m = New ModelState("TollTicketControlNumbers.INSERT.CreateManualControlNumbers")
-            m.HashTable("TCOGUID") = uddTCO.SelectedRow.Cells(m_schTM.Fn(Schema.TCOMain.Fields.TCOGUID, False)).Value
-            m.HashTable(m_schTM.Fn(Schema.TCOMain.Fields.TCO, False)) = uddTCO.SelectedRow.Cells(m_TCO).Value
-            m.HashTable(m_schTM.Fn(Schema.TCOMain.Fields.Qty, False)) = CInt(utxtNumCtrlNumAdd.Value)
+            m.HashTable("TCOGUID") = uddTCO.SelectedRow.Cells(m_schTM.Fn(Schema.TCOMain.Fields.GUID, False)).Value
+            m.HashTable(m_schTM.Fn(Schema.TCOMain.Fields.Telephone_Control_Officer_Group, False)) = uddTCO.SelectedRow.Cells(m_TCO).Value
+            m.HashTable(m_schTM.Fn(Schema.TCOMain.Fields.Control_Number_Qty_Requested, False)) = CInt(utxtNumCtrlNumAdd.Value)
 
             Try
                 WinController.TransferControl(m)

@@ -108,7 +108,7 @@ Public Class CtrlNumBillingAssociation
     With m_qry
       .Reset()
       .AddRawSQLText("SELECT top 1 ")
-      .AddRawSQLText(m_schTCO.Fn(Schema.TCOMain.Fields.TCOGuid))
+      .AddRawSQLText(m_schTCO.Fn(Schema.TCOMain.Fields.GUID))
       .AddRawSQLText(" as TCOGUID")
       .AddRawSQLText(", ")
       .AddRawSQLText(m_schTCO.Fn(Schema.TCOMain.Fields.ControlNumber))
@@ -124,10 +124,10 @@ Public Class CtrlNumBillingAssociation
       .AddRawSQLText(m_schOrg.Fn(Schema.OrgData.Fields.OrgGuid))
       .AddRawSQLText(" as ORGGUID")
       .AddRawSQLText(" FROM ")
-      .AddRawSQLText(SQLInnerJoin(m_schTCOOrgAcct.ViewName, m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.TCOGuid), m_schTCO.TableName, m_schTCO.Fn(Schema.TCOMain.Fields.TCOGuid), True))
+      .AddRawSQLText(SQLInnerJoin(m_schTCOOrgAcct.ViewName, m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.TCOGuid), m_schTCO.TableName, m_schTCO.Fn(Schema.TCOMain.Fields.GUID), True))
       .AddRawSQLText(SQLInnerJoin(m_schTCOOrgAcct.ViewName, m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.OrgGuid), m_schOrg.TableName, m_schOrg.Fn(Schema.OrgData.Fields.OrgGuid)))
       .AddRawSQLText(" WHERE ")
-      .AddSQLExpression(m_schTCO.Fn(Schema.TCOMain.Fields.TCOGuid), " = ", TCOGuid, DbType.Guid)
+      .AddSQLExpression(m_schTCO.Fn(Schema.TCOMain.Fields.GUID), " = ", TCOGuid, DbType.Guid)
       .AddRawSQLText(" AND ")
       .AddRawSQLText(m_schOrg.Fn(Schema.OrgData.Fields.OrgCode))
       ' The subquery repeats the same joins and TCO filter, so the minimum is taken over this
@@ -137,10 +137,10 @@ Public Class CtrlNumBillingAssociation
       .AddRawSQLText(m_schOrg.Fn(Schema.OrgData.Fields.OrgCode))
       .AddRawSQLText(")")
       .AddRawSQLText(" FROM ")
-      .AddRawSQLText(SQLInnerJoin(m_schTCOOrgAcct.ViewName, m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.TCOGuid), m_schTCO.TableName, m_schTCO.Fn(Schema.TCOMain.Fields.TCOGuid), True))
+      .AddRawSQLText(SQLInnerJoin(m_schTCOOrgAcct.ViewName, m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.TCOGuid), m_schTCO.TableName, m_schTCO.Fn(Schema.TCOMain.Fields.GUID), True))
       .AddRawSQLText(SQLInnerJoin(m_schTCOOrgAcct.ViewName, m_schTCOOrgAcct.Fn(Schema.View.TCOOrgAccountView.Fields.OrgGuid), m_schOrg.TableName, m_schOrg.Fn(Schema.OrgData.Fields.OrgGuid)))
       .AddRawSQLText(" WHERE ")
-      .AddSQLExpression(m_schTCO.Fn(Schema.TCOMain.Fields.TCOGuid), " = ", TCOGuid, DbType.Guid)
+      .AddSQLExpression(m_schTCO.Fn(Schema.TCOMain.Fields.GUID), " = ", TCOGuid, DbType.Guid)
       .AddRawSQLText(")")
       m_dbCmd = .BuildDbCommand
     End With

@@ -97,7 +97,7 @@ Public Class TCOMain
         Dim lr_Schema As New CAIRS.Common.Schema.TCOMain
         ' Only rows with the flag set to True match. Rows with a NULL flag are not treated as
         ' VIP here.
-        Dim lr_SearchItem As New Search.Item(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VipFlag, False), "=", True, DbType.Boolean, "", Search.SimpleSqlFunctionType.None)
+        Dim lr_SearchItem As New Search.Item(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VIP_TCO, False), "=", True, DbType.Boolean, "", Search.SimpleSqlFunctionType.None)
         Dim lr_DataTable As DataTable = DoSelectWithoutDisplay(lr_Schema.TableName, lr_SearchItem, True, Nothing, 0, "*", Nothing, False)
         p_modelState.HashTable.Item("DataTable") = lr_DataTable
     End Sub
@@ -110,11 +110,11 @@ Public Class TCOMain
         Dim lr_DAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim lr_CommandBuilder As New DAOHelper.DAOCommandBuilder(lr_DAOHelper)
         lr_CommandBuilder.AddRawSQLText("SELECT ")
-        lr_CommandBuilder.AddRawSQLText(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGUID, True))
+        lr_CommandBuilder.AddRawSQLText(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.GUID, True))
         lr_CommandBuilder.AddRawSQLText(", ")
-        lr_CommandBuilder.AddRawSQLText(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGroupDescription, True))
+        lr_CommandBuilder.AddRawSQLText(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Telephone_Control_Officer_Group, True))
         lr_CommandBuilder.AddRawSQLText(", ")
-        lr_CommandBuilder.AddRawSQLText(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOCodeAttkID, True))
+        lr_CommandBuilder.AddRawSQLText(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Job_Title, True))
         lr_CommandBuilder.AddRawSQLText(", ")
         lr_CommandBuilder.AddRawSQLText(lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.BillingOrganization, True))
         lr_CommandBuilder.AddRawSQLText(", ")
@@ -126,7 +126,7 @@ Public Class TCOMain
         lr_CommandBuilder.AddFromClause()
         ' The left outer join with IS NULL on the association key keeps only groups that have
         ' no billing association. The billing columns in every result row are therefore null.
-        lr_CommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLLeftOuterJoin(lr_Schema.TableName, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGUID, False), lr_BillingAssocSchema.TableName, lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.TCOGuid, False), True, Nothing))
+        lr_CommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLLeftOuterJoin(lr_Schema.TableName, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.GUID, False), lr_BillingAssocSchema.TableName, lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.TCOGuid, False), True, Nothing))
         lr_CommandBuilder.AddWhereClause()
         lr_CommandBuilder.AddSQLExpression(lr_BillingAssocSchema.Fn(ControlNumberBillingAssoc.Fields.GUID, True), " IS ", DBNull.Value, DbType.Guid)
         Dim lr_Command As System.Data.Common.DbCommand = lr_CommandBuilder.BuildDbCommand(True)
@@ -151,27 +151,27 @@ Public Class TCOMain
     Private Sub Do_TCOGroupDropdown(p_modelState As Utilities.ModelState)
         Dim lr_Schema As New CAIRS.Common.Schema.TCOMain
         Dim lr_Ds As New DataSet()
-        ' VipFlag = False alone would skip rows with a NULL flag, since NULL never equals
+        ' VIP_TCO = False alone would skip rows with a NULL flag, since NULL never equals
         ' False. The OR keeps those rows, so only groups flagged VIP are left out.
         Dim lr_SearchGroup As New Search.Group(Search.SearchOperator.[OR])
         Dim lr_Item As Search.Item 'need a filter
 
 
-        lr_Item = New Search.Item(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VipFlag, False), "=", False, DbType.Boolean, "", Search.SimpleSqlFunctionType.None)
+        lr_Item = New Search.Item(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VIP_TCO, False), "=", False, DbType.Boolean, "", Search.SimpleSqlFunctionType.None)
         lr_SearchGroup.AddItemToSearch(lr_Item)
-        lr_Item = New Search.Item(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VipFlag, False), " IS ", DBNull.Value, DbType.Boolean, "", Search.SimpleSqlFunctionType.None)
+        lr_Item = New Search.Item(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VIP_TCO, False), " IS ", DBNull.Value, DbType.Boolean, "", Search.SimpleSqlFunctionType.None)
         lr_SearchGroup.AddItemToSearch(lr_Item)
 
         ' Rows are sorted by group description. The DataSet holds the selected table plus the
         ' key/value dropdown built from it.
-        Dim lr_DataTable As DataTable = DoSelectWithoutDisplay(lr_Schema.TableName, lr_SearchGroup, True, "ORDER BY " & lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGroupDescription, False), 0, "*", Nothing, False, False)
+        Dim lr_DataTable As DataTable = DoSelectWithoutDisplay(lr_Schema.TableName, lr_SearchGroup, True, "ORDER BY " & lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Telephone_Control_Officer_Group, False), 0, "*", Nothing, False, False)
         lr_Ds.Tables.Add(lr_DataTable)
 
         Dim lr_Dropdown As DataTable
         Dim lr_DropdownHelper As New CAIRS.Common.DropdownHelper()
 
-        lr_Dropdown = lr_DropdownHelper.BuildKeyValueDropdown(lr_DataTable, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGUID, False), GetType(Guid), lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGroupDescription, False), GetType(String))
-        lr_DropdownHelper.AddDropdownToDataset(lr_Ds, lr_Dropdown, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGroupDescription, False))
+        lr_Dropdown = lr_DropdownHelper.BuildKeyValueDropdown(lr_DataTable, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.GUID, False), GetType(Guid), lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Telephone_Control_Officer_Group, False), GetType(String))
+        lr_DropdownHelper.AddDropdownToDataset(lr_Ds, lr_Dropdown, lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Telephone_Control_Officer_Group, False))
 
         p_modelState.HashTable.Item("DataSet") = lr_Ds
     End Sub
@@ -370,8 +370,8 @@ Public Class TCOMain
 
     Public Function GetTCOAndNumberOfControlNumbersToCreate(Optional TCOGuid As Guid? = Nothing) As DataTable
         Dim lr_Schema As New CAIRS.Common.Schema.TCOMain
-        Dim fn1 As String = lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.NumberOfIncidentsPerDay, False)
-        Dim fn2 As String = lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGroupDescription, False)
+        Dim fn1 As String = lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Control_Number_Qty_Requested, False)
+        Dim fn2 As String = lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.Telephone_Control_Officer_Group, False)
         Dim dt As DataTable
 
         Dim ds As DataSet
@@ -391,13 +391,13 @@ Public Class TCOMain
         ' when asked for by its key. Without a key, only non-VIP groups come back.
         If TCOGuid.HasValue Then
             lr_CommandBuilder.AddAndClause()
-            lr_CommandBuilder.AddSQLExpression(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.TCOGUID, False), "=", TCOGuid.Value, DbType.Guid)
+            lr_CommandBuilder.AddSQLExpression(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.GUID, False), "=", TCOGuid.Value, DbType.Guid)
         Else
             lr_CommandBuilder.AddAndClause()
             lr_CommandBuilder.AddRawSQLText("(")
-            lr_CommandBuilder.AddSQLExpression(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VipFlag, False), "=", False, DbType.Boolean)
+            lr_CommandBuilder.AddSQLExpression(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VIP_TCO, False), "=", False, DbType.Boolean)
             lr_CommandBuilder.AddOrClause()
-            lr_CommandBuilder.AddSQLExpression(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VipFlag, False), " IS ", DBNull.Value, DbType.Boolean)
+            lr_CommandBuilder.AddSQLExpression(lr_Schema.Fn(CAIRS.Common.Schema.TCOMain.Fields.VIP_TCO, False), " IS ", DBNull.Value, DbType.Boolean)
             lr_CommandBuilder.AddRawSQLText(")")
         End If
         Dim lr_Command As System.Data.Common.DbCommand = lr_CommandBuilder.BuildDbCommand(True)

@@ -237,7 +237,7 @@ Public Class TollTicketControlNumbers
 		Dim dtVIPTCO As DataTable = DoSelectWithoutDisplay(tblTCOMain.TableName, item)
 
 		Dim guidVIPTCO = Utilities.GuidHelper.ObjectToGuid(dtVIPTCO.Rows(0).Item(tblTCOMain.Fn(tblTCOMain.Fields.GUID)))
-		Dim strVIPTCOName = CStr(dtVIPTCO.Rows(0).Item(tblTCOMain.Fn(tblTCOMain.Fields.TCO_Name)))
+		Dim strVIPTCOName = CStr(dtVIPTCO.Rows(0).Item(tblTCOMain.Fn(tblTCOMain.Fields.Telephone_Control_Officer_Group)))
 
 		newRow = dt.NewRow
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.GUID)) = Guid.NewGuid
@@ -255,7 +255,7 @@ Public Class TollTicketControlNumbers
 		' Callers read the new number, the saved table and the VIP TCO name from these entries.
 		p_modelState.HashTable(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ControlNumber)) = strNewControlNumber
 		p_modelState.HashTable("DataTable") = dt
-		p_modelState.HashTable(tblTCOMain.Fn(tblTCOMain.Fields.TCO_Name)) = strVIPTCOName
+		p_modelState.HashTable(tblTCOMain.Fn(tblTCOMain.Fields.Telephone_Control_Officer_Group)) = strVIPTCOName
 	End Sub
 #End Region
 
@@ -704,7 +704,7 @@ Public Class TollTicketControlNumbers
 			For Each dr As DataRow In TCO_Datatable.Rows
 				guidTCO = CType(dr.Item(tbco.Fn(tbco.Fields.GUID)), Guid)
 				intNumberOfControlNumbers = CInt(dr(tbco.Fn(tbco.Fields.Control_Number_Qty_Requested)))
-				strTCOName = CStr(dr(tbco.Fn(tbco.Fields.TCO_Name)))
+				strTCOName = CStr(dr(tbco.Fn(tbco.Fields.Telephone_Control_Officer_Group)))
 				sqlGroup = New Utilities.Search.Group(Search.SearchOperator.[AND])
 				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.GUID), "=", guidTCO, DbType.Guid))
 				sqlGroup.AddItemToSearch(New Utilities.Search.Item(tTCOSubMain.Fn(tTCOSubMain.Fields.Email_Address), " IS NOT ", DBNull.Value, DbType.String))

@@ -616,7 +616,7 @@ Public Class TollTicketsCallRecordsUpdate
 
             If dtVipTCO.Rows.Count > 0 Then
                 Dim objTCOMain As New Schema.TCOMain
-                Dim tcoGuid As Guid = GuidHelper.ObjectToGuid(dtVipTCO.Rows(0)(objTCOMain.Fn(Schema.TCOMain.Fields.PKID, False)))
+                Dim tcoGuid As Guid = GuidHelper.ObjectToGuid(dtVipTCO.Rows(0)(objTCOMain.Fn(Schema.TCOMain.Fields.GUID, False)))
                 Dim item As New Search.Item(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.TCOGUID, False), "=", tcoGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                 dtCNBA = DoSelectWithoutDisplay(objBAC.TableName, item, True, Nothing, 0, "*", Nothing, False)
 

@@ -196,25 +196,15 @@ Namespace Schema
 		    Limit_By_Account
 		    VIP_TCO
 		    Limit_By_CustomerCode
-		    TCO
-		    Qty
-		    TCOGUID
 		    Proj
 		    Crit
 		    Contr
 		    Threshold
 		    Description
 		    Managers
-		    VipFlag
-		    TCOGroupDescription
-		    TCOCodeAttkID
-		    NumberOfIncidentsPerDay
 		    ControlNumber
-		    PKID
 		    TelephoneControlOfficerGroup
 		    BTN
-		    TCO_Name
-		    TCO_GroupName
 		End Enum
 	End Class
 End Namespace

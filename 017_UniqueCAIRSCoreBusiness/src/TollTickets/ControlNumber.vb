@@ -209,7 +209,7 @@ Namespace TollTickets
             If Me.Validated Then
                 rValues.ValidationErrorMessage = String.Empty
                 ' The group name key is the enum name; TCOGuid is not filled on this path.
-                rValues.TCOGroupName = CType(gCommand.ModelState.HashTable(Schema.TCOMain.Fields.TCO_GroupName.ToString), String)
+                rValues.TCOGroupName = CType(gCommand.ModelState.HashTable(Schema.TCOMain.Fields.Telephone_Control_Officer_Group.ToString), String)
             Else
                 rValues.ValidationErrorMessage = "Error in VIP Control Number validation process."
                 rValues.TCOGroupName = String.Empty

@@ -867,7 +867,7 @@ Namespace CustomReport.Instance.WorkOrder
                 Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.TCO
                     sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.TCOGuid)
                     sourceData.RelatedLookupTableName = Common.Schema.TCOMain.TblName
-                    sourceData.RelatedDisplayField = Common.Schema.TCOMain.Fields.TCO_Name.ToString
+                    sourceData.RelatedDisplayField = Common.Schema.TCOMain.Fields.Telephone_Control_Officer_Group.ToString
                 Case Dropdown.SpecialValueDropdownManager.SpecialOrderFields.Work_Order_Category
                     sourceData.FieldName = Sch.WorkOrderMain.Fn(Common.Schema.WorkOrderMain.Fields.WorkOrderCategoryGUID)
                     sourceData.RelatedLookupTableName = "WorkOrderCategory"
