@@ -126,7 +126,7 @@ Public Class TollTicketControlNumbers
 			group.AddItemToSearch(New Utilities.Search.Item(tbl.Fn(tbl.Fields.Date_Stamp_For_Delete_In_13_Months), "=", intYear, DbType.Int16, , Search.SimpleSqlFunctionType.YEAR))
 		End If
 
-		Dim dt As DataTable = Me.DoSelectWithoutDisplay(tbl.TableName, group, , "ORDER BY " & tbl.Fn(tbl.Fields.ControlNumber), , , , False)
+		Dim dt As DataTable = Me.DoSelectWithoutDisplay(tbl.TableName, group, , "ORDER BY " & tbl.Fn(tbl.Fields.Control_Number), , , , False)
 		ds.Tables.Add(dt)
 		Common.Display.Properties.ColumnIsDropdown(dt.Columns(tbl.Fn(tbl.Fields.Status))) = True
 
@@ -241,7 +241,7 @@ Public Class TollTicketControlNumbers
 
 		newRow = dt.NewRow
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.GUID)) = Guid.NewGuid
-		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ControlNumber)) = strNewControlNumber
+		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Control_Number)) = strNewControlNumber
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Date_Stamp_For_Delete_In_13_Months)) = Date.Now
 		newRow(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Assigned
 		If guidVIPTCO <> Guid.Empty Then
@@ -253,7 +253,7 @@ Public Class TollTicketControlNumbers
 
 		Me.DoUpdateWithoutDisplay(dt)
 		' Callers read the new number, the saved table and the VIP TCO name from these entries.
-		p_modelState.HashTable(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.ControlNumber)) = strNewControlNumber
+		p_modelState.HashTable(tblVipControlNumbers.Fn(tblVipControlNumbers.Fields.Control_Number)) = strNewControlNumber
 		p_modelState.HashTable("DataTable") = dt
 		p_modelState.HashTable(tblTCOMain.Fn(tblTCOMain.Fields.Telephone_Control_Officer_Group)) = strVIPTCOName
 	End Sub
@@ -268,8 +268,8 @@ Public Class TollTicketControlNumbers
 	Private Sub Do_DeleteVIPControlNumber(p_modelState As ModelState)
 		Dim tbl As New Schema.TollTicketControlNumbers
 
-		Dim strControlNumber = CStr(p_modelState.HashTable(tbl.Fn(tbl.Fields.ControlNumber)))
-		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tbl.Fn(tbl.Fields.ControlNumber), "=", strControlNumber, DbType.String)
+		Dim strControlNumber = CStr(p_modelState.HashTable(tbl.Fn(tbl.Fields.Control_Number)))
+		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tbl.Fn(tbl.Fields.Control_Number), "=", strControlNumber, DbType.String)
 		Dim dtControlNumber As DataTable = Me.DoSelectWithoutDisplay(tbl.TableName, item)
 		UnassignControlNumber(dtControlNumber)
 
@@ -363,12 +363,12 @@ Public Class TollTicketControlNumbers
 	''' </summary>
 	Private Sub Do_ChangeControlNumberStatus(p_modelState As ModelState)
 		Dim tblTCN As New Schema.TollTicketControlNumbers
-		Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.ControlNumber)))
+		Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.Control_Number)))
 		Dim newStatus = CType(CByte(p_modelState.HashTable("StatusCode")), DTO.Table.TollTicketControlNumbers.Status)
 
 		Dim queryInfo As CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo
 		queryInfo = CoreBase.Root.DAOCore.DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
-		queryInfo.SearchGroup.AddItemToSearch(New Utilities.Search.Item(tblTCN.Fn(tblTCN.Fields.ControlNumber), "=", controlNumber, DbType.String))
+		queryInfo.SearchGroup.AddItemToSearch(New Utilities.Search.Item(tblTCN.Fn(tblTCN.Fields.Control_Number), "=", controlNumber, DbType.String))
 
 		Using instance = New CoreBase.Root.DAOCore.DAODataCommand.StandardLoadByCriteria(Of DTO.Table.TollTicketControlNumbers.DTOBasic)(queryInfo)
 			Dim dtoControlNumber As DTO.Table.TollTicketControlNumbers.DTOBasic
@@ -407,8 +407,8 @@ Public Class TollTicketControlNumbers
 	''' </summary>
 	Private Sub Do_ValidateControlNumber(p_modelState As ModelState)
 		Dim tblTCN As New Schema.TollTicketControlNumbers
-		Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.ControlNumber)))
-		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblTCN.Fn(tblTCN.Fields.ControlNumber), "=", controlNumber, DbType.String)
+		Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.Control_Number)))
+		Dim item As Utilities.Search.Item = New Utilities.Search.Item(tblTCN.Fn(tblTCN.Fields.Control_Number), "=", controlNumber, DbType.String)
 		Dim dtControlNumber As DataTable = Me.DoSelectWithoutDisplay(tblTCN.TableName, item)
 		Dim tblTT As New Schema.TollTicketMain
 
@@ -517,8 +517,8 @@ Public Class TollTicketControlNumbers
 
 		If dtCNA.Rows.Count <= 0 Then
 			Dim tblTCN As New Schema.TollTicketControlNumbers
-			Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.ControlNumber)))
-			item = New Utilities.Search.Item(tblTCN.Fn(tblTCN.Fields.ControlNumber), "=", controlNumber, DbType.String, "")
+			Dim controlNumber As String = CStr(p_modelState.HashTable(tblTCN.Fn(tblTCN.Fields.Control_Number)))
+			item = New Utilities.Search.Item(tblTCN.Fn(tblTCN.Fields.Control_Number), "=", controlNumber, DbType.String, "")
 			Dim dtTCN As DataTable = Me.DoSelectWithoutDisplay(tblTCN.TableName, item)
 			If dtTCN.Rows.Count > 0 Then
 				TTGuid = Utilities.GuidHelper.ObjectToGuid(dtTCN.Rows(0).Item(tblTCN.Fn(tblTCN.Fields.TCOGuid)))
@@ -813,7 +813,7 @@ Public Class TollTicketControlNumbers
 			newRow(tblTCN.Fn(tblTCN.Fields.GUID)) = Guid.NewGuid
 
 			Dim strNewControlNumber = AutoNumber.Data.StandardActions.GenerateNumber(DTO.Table.AutoNumberSchema.Component.Toll_Ticket_Control_Number)
-			newRow(tblTCN.Fn(tblTCN.Fields.ControlNumber)) = strNewControlNumber
+			newRow(tblTCN.Fn(tblTCN.Fields.Control_Number)) = strNewControlNumber
 
 			newRow(tblTCN.Fn(tblTCN.Fields.Status)) = DTO.Table.TollTicketControlNumbers.Status.Available
 			newRow(tblTCN.Fn(tblTCN.Fields.TCOGuid)) = tcoGuid

@@ -134,7 +134,6 @@ Partial Public Class TollTicketControlNumbers
         InternalNumber
         StatusCode
         ControlNumber
-        Toll_Ticket_Number
     End Enum
 End Class
 End Namespace

@@ -85,8 +85,8 @@ Namespace TollTickets
             Dim schemaTollTicketControlNumber As New Schema.TollTicketControlNumbers
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.DELETE.DeleteVIPControlNumber", _
             "Delete a VIP Control Number")
-            ' The key is the schema field name for Toll_Ticket_Number, not the enum's ToString.
-            gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number)) = p_controlNumber
+            ' The key is the schema field name of Control_Number, the name the handler reads.
+            gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Control_Number)) = p_controlNumber
             Try
                 gCommand.PerformActionNow()
             Catch ex As System.Exception
@@ -126,7 +126,7 @@ Namespace TollTickets
             Dim schemaTollTicketControlNumber As New Schema.TollTicketControlNumbers
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("ReopenTollTicket.UPDATE", _
             "Need to reopen the Toll Ticket, but only the Chief Operator should be able to do this!")
-            gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number)) = p_controlNumber
+            gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Control_Number)) = p_controlNumber
             ' Reopen and ChangeControlNumber send the same three values and differ only in command
             ' name.
             gCommand.ModelState.HashTable("StatusCode") = ControlNumberStatus
@@ -143,7 +143,7 @@ Namespace TollTickets
             Dim schemaTollTicketControlNumber As New Schema.TollTicketControlNumbers
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.UPDATE.ChangeControlNumberStatus", _
             "Need to change the control number status; just need to!")
-            gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number)) = p_controlNumber
+            gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Control_Number)) = p_controlNumber
             gCommand.ModelState.HashTable("StatusCode") = ControlNumberStatus
             gCommand.ModelState.HashTable(Schema.ControlNumbersAssigned.Fields.TTMainGUID.ToString) = TTMainGUID
             Try
@@ -159,7 +159,7 @@ Namespace TollTickets
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.SELECT.ValidateControlNumber", _
             "Validating Toll Ticket Control Number.")
             ' Add throws if the key is already in the table, unlike the indexer used elsewhere.
-            gCommand.ModelState.HashTable.Add(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number), p_controlNumber)
+            gCommand.ModelState.HashTable.Add(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Control_Number), p_controlNumber)
             Try
                 gCommand.PerformActionNow()
             Catch ex As System.Exception
@@ -198,7 +198,7 @@ Namespace TollTickets
             End Try
             ' A missing value makes Trim below throw NullReferenceException, so the handler must
             ' return the number under this key.
-            Me.ControlNumber = CType(gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number)), String)
+            Me.ControlNumber = CType(gCommand.ModelState.HashTable(schemaTollTicketControlNumber.Fn(Schema.TollTicketControlNumbers.Fields.Control_Number)), String)
             ' A blank or whitespace-only number counts as not created.
             If (Me.ControlNumber.Trim <> String.Empty) Then
                 Me.Validated = True 'Tells process that there is a County # and should be validated.
@@ -226,7 +226,7 @@ Namespace TollTickets
             Dim schemaControlNumbersAssigned As New Schema.ControlNumbersAssigned
             Dim gCommand As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.UPDATE.SaveControlNumberAssignedRecord", _
             "Assign Control Number to toll ticket.")
-            gCommand.ModelState.HashTable.Add(schemaTollTicketControlNumbers.Fn(Schema.TollTicketControlNumbers.Fields.Toll_Ticket_Number), Me.ControlNumber)
+            gCommand.ModelState.HashTable.Add(schemaTollTicketControlNumbers.Fn(Schema.TollTicketControlNumbers.Fields.Control_Number), Me.ControlNumber)
             gCommand.ModelState.HashTable.Add(schemaControlNumbersAssigned.Fn(Schema.ControlNumbersAssigned.Fields.TTMainGUID), p_TTMainGUID)
             Try
                 gCommand.PerformActionNow()
