@@ -72,8 +72,8 @@ Public Class FrmCircuitDetail
 
     Private Sub BeforeLoadCallAccounts(sender As Object, e As BeforeLoadCallAccountsEventArgs)
         Dim item As New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo()
-        ' The circuit Name is used as the directory number, trimmed.
-        item.DirectoryNumber = StringManip.ObjectToString(Me(Circuit.Fields.Name.ToString)).Trim()
+        ' The circuit's name is used as the directory number, trimmed.
+        item.DirectoryNumber = StringManip.ObjectToString(Me(Circuit.Fields.Circuit_Name.ToString)).Trim()
         item.BilledAssignmentGUID = BilledAssignmentGUIDInModel
         ' Without a billed assignment there is nothing to link, so the list is left unchanged.
         If item.BilledAssignmentGUID = Guid.Empty Then Return
@@ -349,7 +349,7 @@ Public Class FrmCircuitDetail
     Private Sub amcSubFormDerived_GridAfterCellUpdate(ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcSubFormDerived.GridAfterCellUpdate
         ' Only a change to Name matters here, because Name supplies the directory number used for
         ' the customer code accounts.
-        If e.Cell.Column.Key = Circuit.Fields.Name.ToString Then
+        If e.Cell.Column.Key = Circuit.Fields.Circuit_Name.ToString Then
 
             ManageNameUpdated()
 

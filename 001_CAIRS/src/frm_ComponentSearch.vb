@@ -261,7 +261,7 @@ Public Class frm_ComponentSearch
             If SelectedComponent = "SetDevices" Then
                 componentKeyValue = Convert.ToString(e.RowManager.Item(Schema.View.ConfiguredSetsLocation.Fields.Primary_Number.ToString))
             ElseIf SelectedComponent = "Circuits" Then
-                componentKeyValue = Convert.ToString(e.RowManager.Item(Circuit.Fields.Name.ToString))
+                componentKeyValue = Convert.ToString(e.RowManager.Item(Circuit.Fields.Circuit_Name.ToString))
             ElseIf SelectedComponent = "CellPhones" Then
                 componentKeyValue = Convert.ToString(e.RowManager.Item(CellPhoneMain.Fields.FriendlyName.ToString))
             ElseIf SelectedComponent = "AS5300Sets" Then
@@ -570,7 +570,7 @@ Public Class frm_ComponentSearch
             ' The circuit name is read from the same row only to put it into the activity log
             ' text.
             Dim circuitGUID As New Guid(i.RowManagerForClickedRow.RelatedDataRow(circuitSchema.Fn(Schema.Circuit.Fields.GUID)).ToString)
-            Dim circuitName As String = i.RowManagerForClickedRow.RelatedDataRow(circuitSchema.Fn(Schema.Circuit.Fields.Name)).ToString
+            Dim circuitName As String = i.RowManagerForClickedRow.RelatedDataRow(circuitSchema.Fn(Schema.Circuit.Fields.Circuit_Name)).ToString
             Me.editCircuit(circuitGUID, Me.frmParent.WorkOrderGUID, Me.frmParent.WorkOrderNumber, circuitName)
             Me.frmParent.GetRelatedRecords()
         Catch ex As Exception

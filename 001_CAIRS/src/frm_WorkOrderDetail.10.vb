@@ -185,7 +185,7 @@ Partial Public Class frm_WorkOrderDetail
 
             circuit = New Unique.CAIRS.Common.Schema.Circuit
             Dim strCircuitGUIDName As String = circuit.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.GUID, False)
-            Dim strCircuitNames As String = circuit.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Name, False)
+            Dim strCircuitNames As String = circuit.Fn(Unique.CAIRS.Common.Schema.Circuit.Fields.Circuit_Name, False)
 
             Dim segmentList As New Unique.CAIRS.Common.Schema.View.SegmentList
             Dim strSegmentCircuitGUID As String = segmentList.Fn(Unique.CAIRS.Common.Schema.Segment.Fields.CircuitGUID)

@@ -23,14 +23,14 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Name, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Site, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, True))
 
 		cmdBuilder.AddRawSQLText(" FROM ")
-		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		' This is an anti-join: it keeps rows with no association. A record whose association
 		' row exists with a null billed GUID also passes this filter.
@@ -38,7 +38,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		Using cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
 			Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
-			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Name, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Site, False)).Ordinal, -1)
+			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, False)).Ordinal, -1)
 		End Using
 	End Sub
 
@@ -116,9 +116,9 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText(schSegment.Fn(Schema.Segment.Fields.PrimaryKey, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Name, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Site, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, True))
 
@@ -126,8 +126,8 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		' Both joins are inner joins, so a segment is picked up only when its circuit already
 		' has a billed link. A segment appears once for each billed link its circuit has.
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.Circuit, False), schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), False, Nothing, False))
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), schCircuitAssoc.TableName, schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.CircuitGUID, False), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.Circuit, False), schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), schCircuitAssoc.TableName, schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.CircuitGUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		cmdBuilder.AddSQLExpression(schAssoc.Fn(Schema.BilledAssignmentSegmentAssoc.Fields.BilledAssignmentGUID, True), " IS ", DBNull.Value, DbType.Guid)
@@ -136,7 +136,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 			Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
 			' The circuit's billed assignment GUID becomes the parent of the segment's new
 			' billed record, and the segment's site comes from its circuit.
-			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Name, False)).Ordinal, dtMissing.Columns.Item(schSegment.Fn(Schema.Segment.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Site, False)).Ordinal, dtMissing.Columns.Item(schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, False)).Ordinal)
+			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, False)).Ordinal, dtMissing.Columns.Item(schSegment.Fn(Schema.Segment.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, False)).Ordinal, dtMissing.Columns.Item(schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, False)).Ordinal)
 		End Using
 
 	End Sub
@@ -389,22 +389,22 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Name, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Site, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, True))
 
 		cmdBuilder.AddRawSQLText(" FROM ")
 		' Only circuits that already have a billed record are compared. A circuit with a null
 		' site is not selected by "<>".
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.BilledAssignmentGUIDFieldName, schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.GUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
-		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Site, True))
+		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, True))
 		cmdBuilder.AddRawSQLText("<>")
 		cmdBuilder.AddRawSQLText(schBilled.Fn(Schema.BilledAssignment.Fields.SiteGUID, True))
 		cmdBuilder.AddRawSQLText(" OR ")
@@ -413,7 +413,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		Dim cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
 		cmd.CommandTimeout = DisplayBuilder.CommandTimeout
 		Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
-		UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Name, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.RecordGUID, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Site, False)).Ordinal, -1)
+		UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, False)).Ordinal, -1)
 	End Sub
 
 #End Region

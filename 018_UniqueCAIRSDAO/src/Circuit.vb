@@ -21,17 +21,17 @@ Public Class Circuit : Inherits DAOBase
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As New DAOBaseHelper(New Common.Actions.Circuit, "Circuit")
-        daoSettings.PrimarySortField = Name
+        daoSettings.PrimarySortField = Circuit_Name.ToString
 
         daoSettings.SourceSchema = New Common.Schema.Circuit
         daoSettings.BilledAssignmentAssocSchema = New Common.Schema.BilledAssignmentCircuitAssoc
-        daoSettings.BilledAssignmentPrimaryNameField = Name
+        daoSettings.BilledAssignmentPrimaryNameField = Circuit_Name.ToString
 
         daoSettings.Displays.InsertUpdate = "Circuit.InsertUpdate"
         daoSettings.Displays.ListClass = New Common.Display.Keys.Circuit.DisplayListCircuitOnly
         daoSettings.Displays.List = "Circuit.List"
 
-        daoSettings.ComponentName = Name
+        daoSettings.ComponentName = Circuit_Name.ToString
 
         Return daoSettings
     End Function
@@ -39,7 +39,7 @@ Public Class Circuit : Inherits DAOBase
 #End Region
 
     Public Function GetCircuitAssignmentName(ByVal circuitGuid As System.Guid, ByVal daoHelper As DAOHelper) As String
-        Return ExecuteScalarByRecord(daoHelper, m_settings.SourceSchema.TableOrViewName, Common.Schema.Circuit.Fields.Name.ToString(), circuitGuid, "GUID")
+        Return ExecuteScalarByRecord(daoHelper, m_settings.SourceSchema.TableOrViewName, Common.Schema.Circuit.Fields.Circuit_Name.ToString(), circuitGuid, "GUID")
     End Function
 
     Protected Overrides Sub DoInsert(ByVal p_modelState As Unique.Utilities.ModelState)
@@ -104,7 +104,7 @@ Public Class Circuit : Inherits DAOBase
             DoList(p_modelState, _
             search, _
             m_settings.Displays.List, _
-            " ORDER BY " + Common.Schema.Circuit.Fields.Name.ToString)
+            " ORDER BY " + Common.Schema.Circuit.Fields.Circuit_Name.ToString)
         End If
     End Sub
 
@@ -222,7 +222,7 @@ Public Class Circuit : Inherits DAOBase
         Dim circuitSchema As New Common.Schema.Circuit
         Dim group As New Unique.Utilities.Search.Group
         Dim nameToSearch As String = p_modelState.HashTable("Name")
-        Dim fieldNameToSearch As String = Common.Schema.Circuit.Fields.Name.ToString
+        Dim fieldNameToSearch As String = Common.Schema.Circuit.Fields.Circuit_Name.ToString
 
         Dim item As New Unique.Utilities.Search.Item(fieldNameToSearch, " = ", nameToSearch, DbType.String)
         group.AddItemToSearch(item)

@@ -45,7 +45,7 @@ Public Class Segment
         ' assignment name is its parent circuit's name.
         Dim circuitGuid As Guid = ExecuteScalarByRecord(daoHelper, m_settings.SourceSchema.TableOrViewName, Common.Schema.Segment.Fields.CircuitGUID.ToString(), segmentGuid, "GUID")
         Dim circuitSchema As New Common.Schema.Circuit
-        Return ExecuteScalarByRecord(daoHelper, circuitSchema.TableName, Common.Schema.Circuit.Fields.Name.ToString(), circuitGuid, "GUID")
+        Return ExecuteScalarByRecord(daoHelper, circuitSchema.TableName, Common.Schema.Circuit.Fields.Circuit_Name.ToString(), circuitGuid, "GUID")
     End Function
 
 #End Region
@@ -74,7 +74,7 @@ Public Class Segment
 
             Dim circuitSchema As New Common.Schema.Circuit
 
-            Dim segmentText As String = circuitDS.Tables(circuitSchema.TableName).Rows(0).Item(circuitSchema.Fn(Common.Schema.Circuit.Fields.Name)).ToString
+            Dim segmentText As String = circuitDS.Tables(circuitSchema.TableName).Rows(0).Item(circuitSchema.Fn(Common.Schema.Circuit.Fields.Circuit_Name)).ToString
 
             Dim s As New Common.Schema.Segment
 

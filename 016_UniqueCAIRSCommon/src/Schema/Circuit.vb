@@ -346,7 +346,6 @@ Namespace Schema
             Site_Guid
             Organization_GUID
             Subscriber_Profile_Guid
-            Name
             WorkOrderNum
             WorkOrderSubNum
             WorkOrderSuffixNum
@@ -357,8 +356,6 @@ Namespace Schema
             Location_Building_MISC_Key
             Site_Organization_MISC_Key
             CreatedBy
-            RecordGUID
-            Site
             Circuit_Type_GUID
             Subscriber_GUID
             TCO_GUID
