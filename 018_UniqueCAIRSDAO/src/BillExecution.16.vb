@@ -393,7 +393,7 @@ Partial Friend Class BillExecution
             Dim bac As New CAIRS.Common.Schema.BillingAccountOrgAssoc
             Dim org As New CAIRS.Common.Schema.OrgData
 
-            Dim fnOrgName As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.Name)
+            Dim fnOrgName As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.Organization_Name)
             Dim fnOrgLevel As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.LevelNum)
 
             bldr.AddRawSQLText("SELECT ")

@@ -42,7 +42,7 @@ Partial Friend Class BillExecution
 
             ' Joins the organization code and name with a ' ~~~ ' separator using + string
             ' concatenation in SQL; if either part is NULL the whole value is NULL.
-            Dim caseExpression As String = schOrgData.Fn(OrgData.Fields.Code) & " + ' ~~~ ' + " & schOrgData.Fn(OrgData.Fields.Name)
+            Dim caseExpression As String = schOrgData.Fn(OrgData.Fields.Code) & " + ' ~~~ ' + " & schOrgData.Fn(OrgData.Fields.Organization_Name)
 
             result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Note)))
             result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Date)))

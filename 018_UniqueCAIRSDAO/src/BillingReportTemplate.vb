@@ -2603,7 +2603,7 @@ Public Class BillingReportTemplate
 
         Protected Function TranslateOrgGuidToName(orgGuid As Guid) As String
             Dim schOrg As New OrgData
-            Dim fnNAme As String = schOrg.Fn(Schema.OrgData.Fields.Name, False)
+            Dim fnNAme As String = schOrg.Fn(Schema.OrgData.Fields.Organization_Name, False)
             Dim res As String = StringManip.ObjectToString(Me.ExecuteScalarByRecord(schOrg.TableName, fnNAme, orgGuid, "GUID", False))
 
             Return res

@@ -136,7 +136,7 @@ Public Class ConfigurationPackage
 
         cBuilder.AddRawSQLText("SELECT " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.GUID))
         cBuilder.AddRawSQLText("," & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.ParentGUID))
-        cBuilder.AddRawSQLText("," & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.Name))
+        cBuilder.AddRawSQLText("," & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.Organization_Name))
         cBuilder.AddRawSQLText(",(SELECT " & TableSchemaOrgLevel.TableName & "." & TableSchemaOrgLevel.Fn(Schema.OrgLevel.Fields.Name))
         cBuilder.AddRawSQLText(" FROM " & TableSchemaOrgLevel.TableName & " ")
         cBuilder.AddRawSQLText("WHERE " & TableSchemaOrgLevel.TableName & "." & TableSchemaOrgLevel.Fn(Schema.OrgLevel.Fields.GUID) & " = ")
@@ -147,7 +147,7 @@ Public Class ConfigurationPackage
         cBuilder.AddRawSQLText("AND " & tableschemaAccount.Fn(ConfigurationPackageOrgAssoc.Fields.PackageGUID) & " = '" & accountGUID.ToString & "') AS HasAccess ")
         ' Ordering by level and then name carries into the row order of both split tables.
         cBuilder.AddRawSQLText("FROM " & tableschema.TableName & " ORDER BY " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.OrgLevelGUID))
-        cBuilder.AddRawSQLText(" , " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.Name))
+        cBuilder.AddRawSQLText(" , " & tableschema.TableName & "." & tableschema.Fn(OrgData.Fields.Organization_Name))
 
         dataAdapter.SelectCommand = cBuilder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbcon2

@@ -277,7 +277,7 @@ Partial Public Class DAOBase
                                assocSchema.OrganizationGuidFieldName)
         p.SetDropSchema(schOrg.TableName,
                         schOrg.Fn(OrgData.Fields.GUID),
-                        schOrg.Fn(OrgData.Fields.Name))
+                        schOrg.Fn(OrgData.Fields.Organization_Name))
 
         Loader.DoLoad(p_modelState, p)
 
@@ -866,7 +866,7 @@ Partial Public Class DAOBase
         Dim primaryName As String
         Dim fnPrimaryField As String
         Dim schOrg As New OrgData
-        Dim OrgPrimaryField As String = schOrg.Fn(OrgData.Fields.Name)
+        Dim OrgPrimaryField As String = schOrg.Fn(OrgData.Fields.Organization_Name)
         Dim OrgGuidField As String = schOrg.Fn(OrgData.Fields.GUID)
 
         If Me.m_settings.BilledAssignmentParentAssocSchema IsNot Nothing AndAlso m_settings.ParentGuidFieldName <> String.Empty Then

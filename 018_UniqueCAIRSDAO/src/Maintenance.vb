@@ -406,8 +406,8 @@ Public Class Maintenance
 
         sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.GUID, True) & ", ")
         sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.ParentGUID, True) & ", ")
-        sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Level, True) & ", ")
-        sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Name, True) & ", ")
+        sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Level, True) & ", ")
+        sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Name, True) & ", ")
         sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.GUID, True) & " AS BillingAccountGUID , ")
         sqlBuilder.AddRawSQLText(schAccount.Fn(View.BaseAccountConsolidation.Fields.Account_Number, True))
 
@@ -448,7 +448,7 @@ Public Class Maintenance
             End If
         End If
         sqlBuilder.AddRawSQLText(" Order by ")
-        sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Level, True))
+        sqlBuilder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Level, True))
 
         dataAdapter.SelectCommand = sqlBuilder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
@@ -475,7 +475,7 @@ Public Class Maintenance
     Private Sub DoOrganizationListComplete(p_modelState As ModelState)
         Dim schOrg As New OrgData
         Dim orgFilter As String = schOrg.Fn(OrgData.Fields.ParentGUID)
-        Dim additionalSQL As String = " ORDER BY " & schOrg.Fn(OrgData.Fields.Level) & "," & schOrg.Fn(OrgData.Fields.Name) & "," & schOrg.Fn(OrgData.Fields.GUID)
+        Dim additionalSQL As String = " ORDER BY " & schOrg.Fn(OrgData.Fields.Organization_Level) & "," & schOrg.Fn(OrgData.Fields.Organization_Name) & "," & schOrg.Fn(OrgData.Fields.GUID)
         If p_modelState.HashTable.Contains("GUID") Then
             MyBase.DoList(p_modelState, "Organization.List", orgFilter, additionalSQL)
         Else
@@ -731,7 +731,7 @@ Public Class Maintenance
                     strCondition = " = "
                     showRootOrganizations = True
             End Select
-            strWhere = " WHERE " & schOrg.Fn(OrgData.Fields.Level) & strCondition & userOrgLevel.ToString
+            strWhere = " WHERE " & schOrg.Fn(OrgData.Fields.Organization_Level) & strCondition & userOrgLevel.ToString
             If showRootOrganizations Then
                 'Only display the Organizations without any parent: ie: the top of each tree.
                 strWhere = strWhere & " AND " & schOrg.Fn(OrgData.Fields.ParentGUID) & " IS NULL"
@@ -743,12 +743,12 @@ Public Class Maintenance
         builder.AddRawSQLText("SELECT ")
 
         builder.AddRawSQLText(schOrg.Fn(OrgData.Fields.GUID) & " AS ValueKEY, ")
-        builder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Name) & " AS DataVALUE, ")
-        builder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Level))
+        builder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Name) & " AS DataVALUE, ")
+        builder.AddRawSQLText(schOrg.Fn(OrgData.Fields.Organization_Level))
 
         builder.AddRawSQLText(" FROM " & schOrg.TableName)
         builder.AddRawSQLText(strWhere)
-        builder.AddRawSQLText(" ORDER BY " & schOrg.Fn(OrgData.Fields.Name))
+        builder.AddRawSQLText(" ORDER BY " & schOrg.Fn(OrgData.Fields.Organization_Name))
 
         dataAdapter.SelectCommand = builder.BuildDbCommand(True)
         dataAdapter.SelectCommand.Connection = dbConn
@@ -1044,9 +1044,9 @@ Public Class Maintenance
         Dim schOrg As New OrgData
         Dim dataTableName As String = schOrg.TableName
         Dim guidFldName As String = schOrg.Fn(OrgData.Fields.GUID)
-        Dim nameFldName As String = schOrg.Fn(OrgData.Fields.Name)
+        Dim nameFldName As String = schOrg.Fn(OrgData.Fields.Organization_Name)
         Dim parentFldName As String = schOrg.Fn(OrgData.Fields.ParentGUID)
-        Dim levelFldName As String = schOrg.Fn(OrgData.Fields.LevelOrder)
+        Dim levelFldName As String = schOrg.Fn(OrgData.Fields.Organization_Level)
 
         Dim selectFields As String = guidFldName & ", " & nameFldName
         Dim sqlOrderBy As String = " ORDER BY " & levelFldName & ", " & nameFldName

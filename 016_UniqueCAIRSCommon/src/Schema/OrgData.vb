@@ -236,7 +236,6 @@ Partial Public Class OrgData
         IsBillingRollup
         Level
         OrgData_Direction
-        LevelOrder
         OrgCode
         OrgGuid
         OrgLevelGUID
