@@ -52,7 +52,7 @@ Partial Friend Class BillExecution
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.JackName)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.CircuitID)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.StartChargingDate)))
-            lstSelect.Add(SelectField.CreateMatching(orgData.Fn(Schema.OrgData.Fields.OrgName)))
+            lstSelect.Add(SelectField.CreateMatching(orgData.Fn(Schema.OrgData.Fields.Organization_Name)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.StopChargingDate)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.ServiceStatusText)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.LastRevisedDate)))
@@ -73,7 +73,7 @@ Partial Friend Class BillExecution
             cmdBuilder.AddFromClause()
             ' A left outer join keeps services that have no matching organization; their
             ' OrgName comes back as DBNull.
-            cmdBuilder.AddLeftOuterJoin(schEST.ViewName, schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.Organization, True), orgData.TableName, orgData.Fn(Schema.OrgData.Fields.Id))
+            cmdBuilder.AddLeftOuterJoin(schEST.ViewName, schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.Organization, True), orgData.TableName, orgData.Fn(Schema.OrgData.Fields.GUID))
             cmdBuilder.AddWhereClause()
             cmdBuilder.AddSQLExpression(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.BillHistoryID), "=", Me.m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)
             cmdBuilder.AddAndClause()
@@ -207,7 +207,7 @@ Partial Friend Class BillExecution
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.JackName)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.CircuitID)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.StartChargingDate)))
-            lstSelect.Add(SelectField.CreateMatching(orgData.Fn(Schema.OrgData.Fields.OrgName)))
+            lstSelect.Add(SelectField.CreateMatching(orgData.Fn(Schema.OrgData.Fields.Organization_Name)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.StopChargingDate)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.ServiceStatusText)))
             lstSelect.Add(SelectField.CreateMatching(schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.LastRevisedDate)))
@@ -228,7 +228,7 @@ Partial Friend Class BillExecution
             cmdBuilder.AddFromClause()
             ' A left outer join keeps services that have no matching organization; their
             ' OrgName comes back as DBNull.
-            cmdBuilder.AddLeftOuterJoin(schEST.ViewName, schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.Organization, True), orgData.TableName, orgData.Fn(Schema.OrgData.Fields.Id))
+            cmdBuilder.AddLeftOuterJoin(schEST.ViewName, schEST.Fn(Schema.View.EquipmentServiceAssignedList.Fields.Organization, True), orgData.TableName, orgData.Fn(Schema.OrgData.Fields.GUID))
             cmdBuilder.AddWhereClause()
             ' Requires m_helpBillRecord to be set before export, since its BilledHistoryGUID
             ' limits the query to one bill.

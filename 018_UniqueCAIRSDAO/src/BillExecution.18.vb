@@ -69,7 +69,7 @@ Partial Friend Class BillExecution
             ' organization; those columns come back NULL.
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Common.Schema.Site.Fields.GUID))
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.TypeOfServiceGUID, True), schTos.TableName, schTos.Fn(Common.Schema.TypeOfService.Fields.GUID), False)
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrganizationGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrganizationGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.GUID), False)
             cmdBuilder.AddWhereClause()
             ' Only adjustments of the current bill are exported.
             cmdBuilder.AddSQLExpression(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)

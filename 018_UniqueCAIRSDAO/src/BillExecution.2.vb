@@ -150,19 +150,19 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schOrg.Fn(Schema.OrgData.Fields.PrimaryKey, True))
+		cmdBuilder.AddRawSQLText(schOrg.Fn(Schema.OrgData.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schOrg.Fn(Schema.OrgData.Fields.Full_NM, True))
+		cmdBuilder.AddRawSQLText(schOrg.Fn(Schema.OrgData.Fields.Organization_Name, True))
 
 		cmdBuilder.AddRawSQLText(" FROM ")
-		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schOrg.TableName, schOrg.Fn(Schema.OrgData.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schOrg.TableName, schOrg.Fn(Schema.OrgData.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		cmdBuilder.AddRawSQLText(" WHERE ")
 		cmdBuilder.AddSQLExpression(schAssoc.BilledAssignmentGUIDFieldName, " IS ", DBNull.Value, DbType.Guid)
 
 		Using cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
 			Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
 			' Organizations get neither a site nor a parent billed record.
-			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schOrg.Fn(Schema.OrgData.Fields.Full_NM, False)).Ordinal, dtMissing.Columns.Item(schOrg.Fn(Schema.OrgData.Fields.PrimaryKey, False)).Ordinal, -1, -1)
+			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schOrg.Fn(Schema.OrgData.Fields.Organization_Name, False)).Ordinal, dtMissing.Columns.Item(schOrg.Fn(Schema.OrgData.Fields.GUID, False)).Ordinal, -1, -1)
 		End Using
 	End Sub
 

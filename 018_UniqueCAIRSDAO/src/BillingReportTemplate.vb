@@ -2017,18 +2017,18 @@ Public Class BillingReportTemplate
             Private Sub CreateGetParentCommand(helpDAO As DAOHelper)
                 Dim schOrg As New OrgData
                 Dim itmOrgGuid As New Unique.Utilities.Search.Item(schOrg.Fn(Schema.OrgData.Fields.GUID, False), "=", Guid.Empty, DbType.Guid, "", SimpleSqlFunctionType.None)
-                Me.m_dbCmdGetParent = m_baseDAO.BuildCommandWithoutDisplay(helpDAO, schOrg.TableName, itmOrgGuid, Nothing, 1, schOrg.Fn(Schema.OrgData.Fields.ParentOrganizationGUID, False), Nothing, False)
+                Me.m_dbCmdGetParent = m_baseDAO.BuildCommandWithoutDisplay(helpDAO, schOrg.TableName, itmOrgGuid, Nothing, 1, schOrg.Fn(Schema.OrgData.Fields.ParentGUID, False), Nothing, False)
             End Sub
 
             Private Sub CreateGetIsBillingRollupCommand(helpDAO As DAOHelper)
                 Dim schOrg As New OrgData
                 Dim itmOrgGuid As New Unique.Utilities.Search.Item(schOrg.Fn(Schema.OrgData.Fields.GUID, False), "=", Guid.Empty, DbType.Guid, "", SimpleSqlFunctionType.None)
-                Me.m_dbCmdGetIsBillingRollup = m_baseDAO.BuildCommandWithoutDisplay(helpDAO, schOrg.TableName, itmOrgGuid, Nothing, 1, schOrg.Fn(Schema.OrgData.Fields.IsBillingRollup, False), Nothing, False)
+                Me.m_dbCmdGetIsBillingRollup = m_baseDAO.BuildCommandWithoutDisplay(helpDAO, schOrg.TableName, itmOrgGuid, Nothing, 1, schOrg.Fn(Schema.OrgData.Fields.Billing_Rollup, False), Nothing, False)
             End Sub
 
             Private Sub CreateGetChildrenCommand(helpDAO As DAOHelper)
                 Dim schOrg As New OrgData
-                Dim itmOrgGuid As New Unique.Utilities.Search.Item(schOrg.Fn(Schema.OrgData.Fields.ParentOrganizationGUID, False), "=", Guid.Empty, DbType.Guid, "", SimpleSqlFunctionType.None)
+                Dim itmOrgGuid As New Unique.Utilities.Search.Item(schOrg.Fn(Schema.OrgData.Fields.ParentGUID, False), "=", Guid.Empty, DbType.Guid, "", SimpleSqlFunctionType.None)
                 Me.m_dbCmdGetChildren = m_baseDAO.BuildCommandWithoutDisplay(helpDAO, schOrg.TableName, itmOrgGuid, Nothing, 0, schOrg.Fn(Schema.OrgData.Fields.GUID, False), Nothing, False)
             End Sub
 

@@ -878,7 +878,7 @@ Public Class Subscribers : Inherits DAOBase
         Dim command As System.Data.Common.DbCommand
         Dim daoDS As New DataSet
         DAOCommandBuilder.AddRawSQLText(" SELECT ")
-        DAOCommandBuilder.AddRawSQLText(OrgData.Fn(OrgData.Fields.OrgDataBasicName, True) & " AS OWNERNAME ")
+        DAOCommandBuilder.AddRawSQLText(OrgData.Fn(OrgData.Fields.Organization_Name, True) & " AS OWNERNAME ")
         DAOCommandBuilder.AddRawSQLText("FROM ")
         DAOCommandBuilder.AddRawSQLText(Utilities.ADOMod.SQLLeftOuterJoin(OrgData.TableName, _
                                                          OrgData.Fn(OrgData.Fields.GUID), _

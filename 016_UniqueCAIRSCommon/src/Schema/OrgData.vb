@@ -233,24 +233,16 @@ Partial Public Class OrgData
         Org_ID
         Name
         ParentOrganizationGUID
-        IsBillingRollup
         Level
         OrgData_Direction
-        OrgCode
-        OrgGuid
         OrgLevelGUID
         LevelNum
-        OrgDataGUID
         OrgDataResourceManager
-        OrgDataBasicName
-        Id
         OrganizationGUID
         OrganizationName
         OrganizationLevel
         OrganizationOffset
         OrgId
-        PrimaryKey
-        Full_NM
         OrgShortName
         Tracking_Center_Name
         Field01
