@@ -96,25 +96,25 @@ Public Class SMALogging
 		Dim schema As New Common.Schema.SMALogging
 		With New DAOHelper.DAOCommandBuilder(dao)
 			.AddRawSQLText("insert into " & schema.TableName & " ([" & schema.Fn(Common.Schema.SMALogging.Fields.GUID) & "], [")
-			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.Data) & "], [")
+			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.Message) & "], [")
 			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.Origination) & "], [" & schema.Fn(Common.Schema.SMALogging.Fields.SessionID))
-			.AddRawSQLText("], [" & schema.Fn(Common.Schema.SMALogging.Fields.Switch) & "], [")
-			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.User) & "], [")
-			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.DateLogged) & "]) values (")
+			.AddRawSQLText("], [" & schema.Fn(Common.Schema.SMALogging.Fields.SwitchGUID) & "], [")
+			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.UserGUID) & "], [")
+			.AddRawSQLText(schema.Fn(Common.Schema.SMALogging.Fields.DateTime) & "]) values (")
 			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.GUID), Guid.NewGuid, DbType.Guid)
 			.AddRawSQLText(", ")
-			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.Data), message, DbType.String)
+			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.Message), message, DbType.String)
 			.AddRawSQLText(", ")
 			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.Origination), origination, DbType.Int32)
 			.AddRawSQLText(", ")
 			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.SessionID), sessionID, DbType.Guid)
 			.AddRawSQLText(", ")
-			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.[Switch]), switchGuid, DbType.Guid)
+			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.SwitchGUID), switchGuid, DbType.Guid)
 			.AddRawSQLText(", ")
-			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.[User]), privs.UserGUID, DbType.Guid)
+			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.UserGUID), privs.UserGUID, DbType.Guid)
 			.AddRawSQLText(", ")
 			' Server local time, not UTC.
-			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.DateLogged), DateTime.Now, DbType.DateTime)
+			.AddSQLParameter(schema.Fn(Common.Schema.SMALogging.Fields.DateTime), DateTime.Now, DbType.DateTime)
 			.AddRawSQLText(")")
 			Return .BuildDbCommand(True)
 		End With
@@ -132,7 +132,7 @@ Public Class SMALogging
 	End Sub
 
 	''' <summary>
-	''' Reuses the SMALogging.List display, filtered to one session id and ordered by DateLogged
+	''' Reuses the SMALogging.List display, filtered to one session id and ordered by DateTime
 	''' so entries read in sequence.
 	''' </summary>
 	Private Shared Sub Do_GetSession(modState As Utilities.ModelState, privs As Common.Privileges)
@@ -142,7 +142,7 @@ Public Class SMALogging
 			   Schema.SMALogging.Fields.SessionID.ToString, "=", modState.HashTable("GUID"), DbType.Guid)
 			Dim ds As DataSet = db.BuildDisplayDataByUserPrivileges("SMALogging.List",
 									 privs, sSearchItem,
-									 " ORDER BY " & Schema.SMALogging.Fields.DateLogged.ToString)
+									 " ORDER BY " & Schema.SMALogging.Fields.DateTime.ToString)
 			modState.HashTable.Add("DataSet", ds)
 		Catch ex As Exception
 			modState.Exception = ex

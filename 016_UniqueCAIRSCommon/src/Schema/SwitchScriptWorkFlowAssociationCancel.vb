@@ -421,10 +421,6 @@ Namespace Schema
             Message
             Origination
             DateTime
-            Data
-            Switch
-            User
-            DateLogged
         End Enum
     End Class
 
