@@ -26,8 +26,8 @@ Public Class SwitchAction
 
         mySettings.Displays.InsertUpdate = "SwitchAction.InsertUpdate"
         mySettings.Displays.List = "SwitchAction.List"
-        mySettings.ParentGuidFieldName = actionSchema.Fn(Schema.SwitchAction.Fields.Switch_GUID)
-        mySettings.PrimarySortField = actionSchema.Fn(Schema.SwitchAction.Fields.Action)
+        mySettings.ParentGuidFieldName = actionSchema.Fn(Schema.SwitchAction.Fields.SwitchGUID)
+        mySettings.PrimarySortField = actionSchema.Fn(Schema.SwitchAction.Fields.Action_Name)
 
         Return mySettings
 
@@ -66,24 +66,24 @@ Public Class SwitchAction
             End If
             ' An action counts as present when a loaded row for this switch has the same action
             ' name.
-            If dt.Select(svaSchema.Fn(Schema.SwitchAction.Fields.Action) + "='" + scriptAction.Action + "'").Length = 0 Then
+            If dt.Select(svaSchema.Fn(Schema.SwitchAction.Fields.Action_Name) + "='" + scriptAction.Action + "'").Length = 0 Then
                 dataRequireUpdate = True
                 Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(db)
                 cmdBuilder.AddRawSQLText("INSERT INTO " + svaSchema.TableName + " (" + _
-                                        svaSchema.Fn(Schema.SwitchAction.Fields.Switch_GUID) + ", " + _
-                                        svaSchema.Fn(Schema.SwitchAction.Fields.Action))
-                cmdBuilder.AddRawSQLText(", " + svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action))
+                                        svaSchema.Fn(Schema.SwitchAction.Fields.SwitchGUID) + ", " + _
+                                        svaSchema.Fn(Schema.SwitchAction.Fields.Action_Name))
+                cmdBuilder.AddRawSQLText(", " + svaSchema.Fn(Schema.SwitchAction.Fields.CairsAction))
                 ' The column list and the values list must carry the set-category entry together,
                 ' so both are added under the same condition.
                 If scriptAction.SetCategory IsNot Nothing Then
                     cmdBuilder.AddRawSQLText(", " + svaSchema.Fn(Schema.SwitchAction.Fields.SetCategory))
                 End If
                 cmdBuilder.AddRawSQLText(") VALUES (")
-                cmdBuilder.AddSQLParameter(svaSchema.Fn(Schema.SwitchAction.Fields.Switch_GUID), switchGuid, DbType.Guid)
+                cmdBuilder.AddSQLParameter(svaSchema.Fn(Schema.SwitchAction.Fields.SwitchGUID), switchGuid, DbType.Guid)
                 cmdBuilder.AddRawSQLText(", ")
-                cmdBuilder.AddSQLParameter(svaSchema.Fn(Schema.SwitchAction.Fields.Action), scriptAction.Action, DbType.String)
+                cmdBuilder.AddSQLParameter(svaSchema.Fn(Schema.SwitchAction.Fields.Action_Name), scriptAction.Action, DbType.String)
                 cmdBuilder.AddRawSQLText(", ")
-                cmdBuilder.AddSQLParameter(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), scriptAction.CairsAction, DbType.Int32)
+                cmdBuilder.AddSQLParameter(svaSchema.Fn(Schema.SwitchAction.Fields.CairsAction), scriptAction.CairsAction, DbType.Int32)
                 If scriptAction.SetCategory IsNot Nothing Then
                     cmdBuilder.AddRawSQLText(", ")
                     ' At this point setCategory equals the action's own category, because the
@@ -107,7 +107,7 @@ Public Class SwitchAction
         Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(db)
         Dim actionSchema As New Schema.SwitchAction
         cmdBuilder.AddRawSQLText("SELECT * FROM " + actionSchema.TableName + " WHERE ")
-        cmdBuilder.AddSQLExpression(actionSchema.Fn(Schema.SwitchAction.Fields.Switch_GUID), "=", switchGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(actionSchema.Fn(Schema.SwitchAction.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
         cmdBuilder.AddRawSQLText(" AND (")
         If setCategory IsNot Nothing Then
             cmdBuilder.AddSQLExpression(actionSchema.Fn(Schema.SwitchAction.Fields.SetCategory), "=", setCategory.Value, DbType.Int32)
@@ -137,16 +137,16 @@ Public Class SwitchAction
         Dim svaSchema As New Schema.SwitchAction
         Dim search As New Search.Group(SearchOperator.And)
 
-        search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Switch_GUID), "=", switchGuid, DbType.Guid))
+        search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.SwitchGUID), "=", switchGuid, DbType.Guid))
         If getBaseActions Then
             ' only add a new action IF we are using the Base data
-            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), "=", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.Install, DbType.Int32))
+            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.CairsAction), "=", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.Install, DbType.Int32))
             search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.SetCategory), " IS ", DBNull.Value, DbType.Int32))
         Else
             ' Set_Type is converted with CByte, so a value outside the byte range throws.
             setCategory = CType(CByte(p_modelState.HashTable("Set_Type")), Schema.SetType.CategoryType)
             ' should only select an action that is from a script that is for a Set type of Category it is designated to 
-            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.Cairs_Action), "<>", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.Install, DbType.Int32))
+            search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.CairsAction), "<>", Schema.SwitchScriptAssociation.SwitchScriptActions.RelatedCairsAction.Install, DbType.Int32))
             search.AddItemToSearch(New Search.Item(svaSchema.Fn(Schema.SwitchAction.Fields.SetCategory), "=", setCategory, DbType.Int32))
         End If
         ' Missing source actions must be inserted before DoList_WithSearch runs, because those

@@ -122,9 +122,6 @@ Namespace Schema
             SetCategory
             _1
             _4
-            Switch_GUID
-            Action
-            Cairs_Action
         End Enum
     End Class
 End Namespace
