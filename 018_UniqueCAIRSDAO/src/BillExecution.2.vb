@@ -60,15 +60,15 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, True))
+		cmdBuilder.AddRawSQLText(schSetDevice.Fn(Schema.StandardSetDevice.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
-		cmdBuilder.AddRawSQLText(schSetDevice.Fn(Schema.StandardSetDevice.Fields.BILocation, True))
+		cmdBuilder.AddRawSQLText(schSetDevice.Fn(Schema.StandardSetDevice.Fields.Set_Device_Identifier, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.Append("OUTERCROSS", New Object() {})
 		cmdBuilder.Append(".", New Object() {})
 		cmdBuilder.AddRawSQLText(schBuilding.Fn(Schema.Building.Fields.Building_Name, False))
 		cmdBuilder.AddRawSQLText(" FROM ")
-		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schSetDevice.TableName, schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schSetDevice.TableName, schSetDevice.Fn(Schema.StandardSetDevice.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		' OUTER APPLY keeps set devices that have no assignment. For those rows the building
 		' column is null.
 		cmdBuilder.AddOuterApplyClause()
@@ -79,7 +79,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		cmdBuilder.AddLeftOuterJoin(schCrossConnect.TableName, schCrossConnect.Fn(Schema.CrossConnect.Fields.SetBldgGUIDS, False), schBuilding.TableName, schBuilding.Fn(Schema.Building.Fields.GUID, False), False, Nothing, False)
 
 		cmdBuilder.AddWhereClause()
-		cmdBuilder.AddCompareFieldExpression(schAssignment.Fn(Schema.Assignment.Fields.StandardSetGUID, True), "=", schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, True))
+		cmdBuilder.AddCompareFieldExpression(schAssignment.Fn(Schema.Assignment.Fields.StandardSetGUID, True), "=", schSetDevice.Fn(Schema.StandardSetDevice.Fields.GUID, True))
 		' Only the first assignment by install date, in ascending order, supplies the
 		' building.
 		cmdBuilder.AddOrderByClause()
@@ -93,7 +93,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		Using cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
 			Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
 			' The building from the first assignment is passed in the site position.
-			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.BILocation, False)).Ordinal, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schBuilding.Fn(Schema.Building.Fields.Building_Name, False)).Ordinal, -1)
+			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.Set_Device_Identifier, False)).Ordinal, dtMissing.Columns.Item(schSetDevice.Fn(Schema.StandardSetDevice.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schBuilding.Fn(Schema.Building.Fields.Building_Name, False)).Ordinal, -1)
 		End Using
 	End Sub
 

@@ -43,14 +43,14 @@ Public Class StandardSetDevice
     myHelper.AssignmentGUIDFieldName = CairsSchema.Assignment.Fields.GUID.ToString
 
     myHelper.BilledAssignmentAssocSchema = New CairsSchema.BilledAssignmentStandardSetDeviceAssoc
-    myHelper.BilledAssignmentPrimaryNameField = mySchema.Fn(CairsSchema.StandardSetDevice.Fields.SetName, False)
+    myHelper.BilledAssignmentPrimaryNameField = mySchema.Fn(CairsSchema.StandardSetDevice.Fields.Set_Device_Identifier, False)
 
     myHelper.Displays.InsertUpdate = "StandardSetDevice.InsertUpdate"
 
     myHelper.Displays.ListClass = New CairsDisplay.StandardSetDevice.DisplayList
 
     myHelper.TrackChangesPrimaryField = "Set_Device_Identifier"
-    myHelper.ComponentName = mySchema.Fn(CairsSchema.StandardSetDevice.Fields.SetName, False)
+    myHelper.ComponentName = mySchema.Fn(CairsSchema.StandardSetDevice.Fields.Set_Device_Identifier, False)
 
     Return myHelper
   End Function
@@ -112,14 +112,14 @@ Public Class StandardSetDevice
                 {1}, 
                 {2}, 
                 {3}, 
-                {4} FROM ", mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetDeviceIdentifier, True), mySchema.Building.Fn(CairsSchema.Building.Fields.Building_Name, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetName, True), mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectIdentifier, True)))
+                {4} FROM ", mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.GUID, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.Set_Device_Identifier, True), mySchema.Building.Fn(CairsSchema.Building.Fields.Building_Name, True), mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetName, True), mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.CrossConnectIdentifier, True)))
 
-    myCMD.AddLeftOuterJoin(mySchema.PrimaryData.TableName, mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, False), mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.GUID, False), True, Nothing, False)
+    myCMD.AddLeftOuterJoin(mySchema.PrimaryData.TableName, mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.GUID, False), mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.GUID, False), True, Nothing, False)
     myCMD.AddLeftOuterJoin(mySchema.Assignment.TableName, mySchema.Assignment.Fn(CairsSchema.Assignment.Fields.GUID, False), mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.AssignmentGUID, False), False, Nothing, False)
     myCMD.AddLeftOuterJoin(mySchema.CrossConnect.TableName, mySchema.CrossConnect.Fn(CairsSchema.CrossConnect.Fields.BuildingGUID, False), mySchema.Building.TableName, mySchema.Building.Fn(CairsSchema.Building.Fields.GUID, False), False, Nothing, False)
 
     myCMD.AddWhereClause()
-    myCMD.AddSQLExpression(mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.SetGUID, True), "=", p_modelState.HashTable("GUID"), DbType.Guid)
+    myCMD.AddSQLExpression(mySchema.PrimaryData.Fn(CairsSchema.StandardSetDevice.Fields.GUID, True), "=", p_modelState.HashTable("GUID"), DbType.Guid)
     Using dbCommand As System.Data.Common.DbCommand = myCMD.BuildDbCommand(True)
       ' The filled data set is handed back to the caller under "DataSet".
       Dim myDataSet As System.Data.DataSet = myDAOManager.FillManager.FillDataSet(dbCommand, mySchema.PrimaryData.TableName, False, False)

@@ -265,10 +265,6 @@ Namespace Schema
             DeviceName
             OrgGUID
             SetName
-            SetGUID
-            SetDeviceIdentifier
-            PrimaryKey
-            BILocation
         End Enum
     End Class
 
