@@ -408,14 +408,14 @@ Public Class VendorMediaImportProject
     End If
     Dim db As New DAOHelper
     Dim schVMPF As New Common.Schema.VendorMediaImportProjectFile
-    Dim fldFileGUID As String = schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportProjectFileGuid)
+    Dim fldFileGUID As String = schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.GUID)
 
     Dim DaoCmd As New DAOHelper.DAOCommandBuilder(db)
     DaoCmd.AddRawSQLText("Update " & schVMPF.TableName)
     DaoCmd.AddRawSQLText(" SET ")
     DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.Status), "=", DTO.Table.VendorMediaImportProjectFile.Status.Ready_To_Import, DbType.Byte)
     DaoCmd.AddCommaToSQLText()
-    DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.ErrorCount), "=", 0, DbType.Int16)
+    DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.Import_Fail_Count), "=", 0, DbType.Int16)
     DaoCmd.AddCommaToSQLText()
     DaoCmd.AddSQLExpression(schVMPF.Fn(Common.Schema.VendorMediaImportProjectFile.Fields.StartRow), "=", 0, DbType.Int16)
     DaoCmd.AddCommaToSQLText()

@@ -2162,7 +2162,7 @@ Public Class VendorMediaImportProjectFile
         Dim prjGUID As Guid = GuidHelper.ObjectToGuid(p_modelstate.HashTable("ProjectGUID"))
 
         Dim fldPrjGUID As String = tblPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.GUID)
-        Dim fldPrjFileName As String = tblPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.ImportedFileName)
+        Dim fldPrjFileName As String = tblPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.File_Name)
         Dim fldStatus As String = tblPrjFile.Fn(Schema.VendorMediaImportProjectFile.Fields.Status)
 
         Dim itm As New Item(fldPrjGUID, "=", prjGUID, DbType.Guid)
@@ -2288,17 +2288,17 @@ Public Class VendorMediaImportProjectFile
 
             builderBase.AddCommaToSQLText()
             ' Reset Failure Count
-            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.FailCount), "=", 0, DbType.Int16)
+            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Import_Fail_Count), "=", 0, DbType.Int16)
 
             builderBase.AddCommaToSQLText()
-            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.ImportCount), "=", 0, DbType.Int16)
+            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Record_Import_Count), "=", 0, DbType.Int16)
 
             builderBase.AddCommaToSQLText()
-            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.ProcessedCount), "=", 0, DbType.Int16)
+            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Record_Upload_Count), "=", 0, DbType.Int16)
 
             builderBase.AddCommaToSQLText()
             ' Reset cost 
-            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Cost), "=", 0, DbType.Decimal)
+            builderBase.AddSQLExpression(.Fn(Schema.VendorMediaImportProjectFile.Fields.Total_Cost), "=", 0, DbType.Decimal)
 
             builderBase.AddRawSQLText(" WHERE ")
             builderBase.AddSQLExpression(fldGUID, "=", p_prjFileGUID, DbType.Guid)

@@ -180,14 +180,7 @@ Namespace Schema
             VendorMediaImportFileRowCountSource
             VendorMediaImportFileActionAlert
             ImportDate
-            Cost
-            ImportCount
-            FailCount
-            ImportedFileName
-            ProcessedCount
-            VendorMediaImportProjectFileGuid
             StatusEnum
-            ErrorCount
             StartRow
             EndRow
             ChargeIDEnd
