@@ -1745,7 +1745,7 @@ Public Class RepriceCallsRequest
 
                         Dim rateGroupsGUID As Guid = GuidHelper.ObjectToGuid(
                             drDialCodeZoneAssoc(myCmdPricing.CallDialRateZoneAssoc.SchCallDialRateZoneAssoc.Fn(
-                                             Common.Schema.UCE_CallDialRateZoneAssoc.Fields.rateGroupGUID)))
+                                             Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID)))
 
                         Dim zoneGroupsGuid As Guid = GuidHelper.ObjectToGuid(
                             drDialCodeZoneAssoc(myCmdPricing.CallDialRateZoneAssoc.SchCallDialRateZoneAssoc.Fn(

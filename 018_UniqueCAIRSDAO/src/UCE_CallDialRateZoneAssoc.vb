@@ -452,14 +452,14 @@ Public Class UCE_CallDialRateZoneAssoc
         Dim cb As New DAOHelper.DAOCommandBuilder(m_daoHelper)
         cb.AddRawSQLText("INSERT INTO UCE_CallDialRateZoneAssoc")
         cb.AddRawSQLText(" (" & m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID) & ", ")
-        cb.AddRawSQLText(m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGroupGUID) & ", ")
+        cb.AddRawSQLText(m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID) & ", ")
         cb.AddRawSQLText(m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID))
         cb.AddRawSQLText(") VALUES (")
         ' The values are added in column order, so the parameters are 0 pricing group, 1 dial
         ' code group, 2 dial code, matching the properties below.
         cb.AddSQLParameter(Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID.ToString(), Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(",")
-        cb.AddSQLParameter(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGroupGUID.ToString(), Guid.Empty, DbType.Guid)
+        cb.AddSQLParameter(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID.ToString(), Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(",")
         cb.AddSQLParameter(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID.ToString(), Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(")")
@@ -562,7 +562,7 @@ Public Class UCE_CallDialRateZoneAssoc
         ' Parameter 0 is the dial code and parameter 1 is the dial code group.
         cb.AddSQLExpression(m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID), "=", Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(" AND (")
-        cb.AddSQLExpression(m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGroupGUID), "=", Guid.Empty, DbType.Guid)
+        cb.AddSQLExpression(m_schUCE_CallDialRateZoneAssoc.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(" )")
 
         m_dbCmd = cb.BuildDbCommand(True)
@@ -710,7 +710,7 @@ Public Class UCE_CallDialRateZoneAssoc
 
     ' DISTINCT checks each dial code and group pair once, even when it is linked under many
     ' pricing groups. A single delete then clears all of them.
-    cb.AddRawSQLText("Select DISTINCT " & sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGroupGUID) & "," & sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID))
+    cb.AddRawSQLText("Select DISTINCT " & sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID) & "," & sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID))
     cb.AddRawSQLText(" FROM " & sdaTemp.TableName)
 
     Dim dbCmd As DbCommand = cb.BuildDbCommand(True)
@@ -724,7 +724,7 @@ Public Class UCE_CallDialRateZoneAssoc
 
       For Each drData As DataRow In (dsData.Tables(0).Rows)
         DialCodeGUID = GuidHelper.ObjectToGuid(drData.Item(sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID)))
-        DialCodeGroupGuid = GuidHelper.ObjectToGuid(drData.Item(sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGroupGUID)))
+        DialCodeGroupGuid = GuidHelper.ObjectToGuid(drData.Item(sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID)))
 
         ' Does this CallDialRateZoneAssoc group still exist?
         myCmdRepair.FindDialCodeGroup.DialCodeGUID = DialCodeGUID

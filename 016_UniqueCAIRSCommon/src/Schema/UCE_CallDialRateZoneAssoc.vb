@@ -138,8 +138,6 @@ Partial Public Class UCE_CallDialRateZoneAssoc
         RateGroupsGUID
         ZoneGroupsGUID
         DialCodesGUID
-        rateGroupGUID
-        DialCodeGroupGUID
     End Enum
 End Class
 
