@@ -74,7 +74,7 @@ Public Class CallPickUpGroupDataSync
         _cmdBldr.AddFromClause()
         _cmdBldr.AddRawSQLText(Schema.SwitchSyncProject.TblName)
         _cmdBldr.AddWhereClause()
-        _cmdBldr.AddSQLExpression(Schema.SwitchSyncProject.Fields.SwitchSyncProjectGUID.ToString, "=", projectGuid, DbType.Guid)
+        _cmdBldr.AddSQLExpression(Schema.SwitchSyncProject.Fields.GUID.ToString, "=", projectGuid, DbType.Guid)
 
         _command = _cmdBldr.BuildDbCommand
         DataTableLoader.FillTable(_table, _helper, _command)

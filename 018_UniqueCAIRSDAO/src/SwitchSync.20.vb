@@ -341,7 +341,7 @@ Partial Public Class SwitchSync
 	Private Function DoAutomaticUpdate(ByVal syncProjectGuid As Guid) As Boolean
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
-		DBCommand.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncProject.Fields.EnableAutoUpdate.ToString & " FROM SwitchSyncProject WHERE ")
+		DBCommand.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncProject.Fields.AutoUpdate.ToString & " FROM SwitchSyncProject WHERE ")
 		DBCommand.AddSQLExpression("GUID", "=", syncProjectGuid, DbType.Guid)
 		Dim o As Object = MyDAOHelper.DB.ExecuteScalar(DBCommand.BuildDbCommand(True))
 		' A missing project or a NULL column means no automatic update.
@@ -354,7 +354,7 @@ Partial Public Class SwitchSync
 	Private Function GetComparisonType(ByVal syncProjectGuid As Guid) As DTO.Table.SwitchSyncProject.ComparisonType
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
-		DBCommand.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncProject.Fields.ComparisonType.ToString & " FROM SwitchSyncProject WHERE ")
+		DBCommand.AddRawSQLText("SELECT " & Common.Schema.SwitchSyncProject.Fields.Comparison_Type.ToString & " FROM SwitchSyncProject WHERE ")
 		DBCommand.AddSQLExpression("GUID", "=", syncProjectGuid, DbType.Guid)
 		Dim o As Object = MyDAOHelper.DB.ExecuteScalar(DBCommand.BuildDbCommand(True))
 		If o Is DBNull.Value OrElse o Is Nothing Then

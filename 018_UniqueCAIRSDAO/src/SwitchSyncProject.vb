@@ -155,9 +155,9 @@ Public Class SwitchSyncProject
         Dim projGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables(0).Rows(0)("GUID"))
 
         ' With no script chosen, no arguments are created.
-        If GuidHelper.IsGuidValueEmpty(ds.Tables(0).Rows(0)(Schema.SwitchSyncProject.Fields.SwitchSyncScriptGUID)) = True Then Return
+        If GuidHelper.IsGuidValueEmpty(ds.Tables(0).Rows(0)(Schema.SwitchSyncProject.Fields.ScriptGUID.ToString)) = True Then Return
 
-        Dim templGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables(0).Rows(0)(Schema.SwitchSyncProject.Fields.SwitchSyncScriptGUID.ToString))
+        Dim templGuid As Guid = GuidHelper.ObjectToGuid(ds.Tables(0).Rows(0)(Schema.SwitchSyncProject.Fields.ScriptGUID.ToString))
 
         UpdateAssociatedScriptParameters(projGuid, templGuid)
     End Sub
@@ -168,8 +168,8 @@ Public Class SwitchSyncProject
         Dim projGuid As Guid = GuidHelper.ObjectToGuid(row("GUID"))
         ' Comparing the original and current versions tells whether the script changed. The row
         ' must carry an original version.
-        Dim originFileGuid As Guid = GuidHelper.ObjectToGuid(row(Schema.SwitchSyncProject.Fields.SwitchSyncScriptGUID.ToString, DataRowVersion.Original))
-        Dim proposedFileGuid As Guid = GuidHelper.ObjectToGuid(row(Schema.SwitchSyncProject.Fields.SwitchSyncScriptGUID.ToString, DataRowVersion.Current))
+        Dim originFileGuid As Guid = GuidHelper.ObjectToGuid(row(Schema.SwitchSyncProject.Fields.ScriptGUID.ToString, DataRowVersion.Original))
+        Dim proposedFileGuid As Guid = GuidHelper.ObjectToGuid(row(Schema.SwitchSyncProject.Fields.ScriptGUID.ToString, DataRowVersion.Current))
 
         ' On a change, the old arguments are deleted before arguments from the new script are
         ' added, all before the base update.
@@ -206,7 +206,7 @@ Public Class SwitchSyncProject
     Public Function GetProjectSyncAction(projectGuid As Guid) As DTO.Table.SwitchSyncProject.SwitchSyncAction
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cb As New DAOHelper.DAOCommandBuilder(helper)
-        cb.AddRawSQLText("SELECT " & Schema.SwitchSyncProject.Fields.SwitchSyncAction.ToString &
+        cb.AddRawSQLText("SELECT " & Schema.SwitchSyncProject.Fields.Action.ToString &
                          " FROM SwitchSyncProject WHERE ")
         cb.AddSQLExpression("GUID", "=", projectGuid, DbType.Guid)
 
@@ -240,7 +240,7 @@ Public Class SwitchSyncProject
         Dim ds As New DataSet
         ' A one-column DataSet is enough to carry the script drop-down.
         ds.Tables.Add(schemaDef.TableName)
-        ds.Tables(schemaDef.TableName).Columns.Add(Schema.SwitchSyncProject.Fields.SwitchSyncScriptGUID.ToString, GetType(Guid))
+        ds.Tables(schemaDef.TableName).Columns.Add(Schema.SwitchSyncProject.Fields.ScriptGUID.ToString, GetType(Guid))
 
         Dim d As New DropDowns(ds, schemaDef.TableName, Me.m_UserPrivs, p_modelState)
         d.BuildDropDown("SwitchSyncProject.InsertUpdate", schemaDef, Nothing, Nothing, p_modelState, Nothing, False)

@@ -232,13 +232,8 @@ Namespace Schema
             TaskName
             SyncType
             IsSingleSetSync
-            EnableAutoUpdate
-            ComparisonType
-            SwitchSyncProjectGUID
             Script
             RevisionProcessSearch
-            SwitchSyncScriptGUID
-            SwitchSyncAction
             ' Columns the client's sync project window (001 Frm_SwitchSyncProjectMain) names; nullable, added under the session-8 ruling.
             DataFilter
             ScriptDisplayAdvancedOptions
