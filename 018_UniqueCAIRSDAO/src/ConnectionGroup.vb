@@ -92,7 +92,7 @@ Public Class ConnectionGroup
                                            groupSchema.TableName, _
                                            pathSchema.TableName, _
                                            groupSchema.Fn(Schema.ConnectionGroup.Fields.GUID, True), _
-                                           pathSchema.Fn(Schema.ConnectionPath.Fields.ConnectionGUID, True), _
+                                           pathSchema.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, True), _
                                            pathSchema.Fn(Schema.ConnectionPath.Fields.GUID, True), _
                                            importDetail.Fn(Schema.CrossImportDetail.Fields.PathGuid, True)))
       sql.AddWhereClause()
@@ -146,11 +146,11 @@ Public Class ConnectionGroup
 
     'Get the table of connection paths to merge from
     Dim connPath As New Schema.ConnectionPath
-    Dim criteria As New Search.Item(connPath.Fn(Schema.ConnectionPath.Fields.ConnectionGUID, False), "=", connectionGroupGUID, Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+    Dim criteria As New Search.Item(connPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False), "=", connectionGroupGUID, Data.DbType.Guid, "", Search.SimpleSqlFunctionType.None)
     ' Source and merge paths are both sorted by PathCount. Rows are then paired by index, so row
     ' i of one group is compared with and mapped to row i of the other. Changing either sort
     ' breaks that pairing.
-    Dim sortOrder As String = " ORDER BY " & connPath.Fn(Schema.ConnectionPath.Fields.PathCount, False)
+    Dim sortOrder As String = " ORDER BY " & connPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)
     Dim connectionPaths As Data.DataTable = MyBase.DoSelectWithoutDisplay(connPath.TableName, criteria, False, sortOrder, 0, "*", Nothing, False)
 
     ' 2.	Verify mergeability; if there are mismatches, generate an error schema (MergeMismatchError) that the presentation layer will use to generate an error report and then throw an UniqueException stating that they should review the error report.
@@ -158,7 +158,7 @@ Public Class ConnectionGroup
     Dim elements As New Hashtable
 
     'Used to merge connection groups
-    Dim PathCountPathName As String = connPath.Fn(Schema.ConnectionPath.Fields.PathCount, False)
+    Dim PathCountPathName As String = connPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)
     Dim PathCountIDName As String = connPath.Fn(Schema.ConnectionPath.Fields.GUID, False)
     ' The ordinal is read from connectionPaths but is also used on connPathsToMerge rows. Both
     ' tables come from the same "*" select on the ConnectionPath table, so the column order

@@ -22,9 +22,9 @@ Public Class ConnectionPath
 
 	Private Shared Function Settings() As DAOBase.DAOBaseHelper
 		Dim baseSettings As New DAOBase.DAOBaseHelper(New CAIRS.Common.Actions.ConnectionPath, "Connection Path")
-		' Paths are children of a connection group and list in SeqNo order by default.
+		' Paths are children of a connection group and list in Path_Number order by default.
 		baseSettings.ParentGuidFieldName = Schema.ConnectionPath.Fields.ConnectionGroupGUID.ToString
-		baseSettings.PrimarySortField = Schema.ConnectionPath.Fields.SeqNo.ToString
+		baseSettings.PrimarySortField = Schema.ConnectionPath.Fields.Path_Number.ToString
 		baseSettings.SourceSchema = New Schema.ConnectionPath
 
 		baseSettings.Displays.InsertUpdate = "ConnectionPath.InsertUpdate"
@@ -286,7 +286,7 @@ Public Class ConnectionPath
 
 	Friend Sub Do_GetMinPath(ByVal p_modelState As ModelState)
 		Dim schPath As Schema.ConnectionPath = New Schema.ConnectionPath()
-		Dim fn_SeqNo As String = schPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False)
+		Dim fn_SeqNo As String = schPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)
 		Dim dbHelper As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
 		Dim builder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dbHelper)
 		Dim pathGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
@@ -302,7 +302,7 @@ Public Class ConnectionPath
 
 	Friend Sub Do_GetMaxPath(ByVal p_modelState As ModelState)
 		Dim schPath As Schema.ConnectionPath = New Schema.ConnectionPath()
-		Dim fn_SeqNo As String = schPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False)
+		Dim fn_SeqNo As String = schPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)
 		Dim dbHelper As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
 		Dim builder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dbHelper)
 		Dim pathGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
@@ -418,7 +418,7 @@ Public Class ConnectionPath
 
 		'build a hash table of dpeth values still there
 		Dim positionHashtable As New Hashtable
-		Dim positionOrdinal As Integer = pathRangeDataSet.Tables(0).Columns(schConnectionPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False)).Ordinal()
+		Dim positionOrdinal As Integer = pathRangeDataSet.Tables(0).Columns(schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)).Ordinal()
 
 		For Each row As DataRow In pathRangeDataTable.Rows
 			' Hashtable.Add throws ArgumentException if two existing paths in the range share
@@ -435,7 +435,7 @@ Public Class ConnectionPath
 				Dim newRow As DataRow = pathRangeDataTable.NewRow()
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid, False))) = Guid.NewGuid()
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False))) = connectionGroupGuid
-				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False))) = i
+				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False))) = i
 				' Template values are copied after the key columns, so any non-null key column
 				' in the template row replaces the value set above.
 				For Each column As DataColumn In dtMain.Columns
@@ -481,8 +481,8 @@ Public Class ConnectionPath
 
 				' Both bounds are inclusive and are added to the caller's search group, which
 				' is changed in place.
-				searchGroup.AddItemToSearch(New Search.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False), ">=", lowerBound, DbType.Int32))
-				searchGroup.AddItemToSearch(New Search.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False), "<=", upperBound, DbType.Int32))
+				searchGroup.AddItemToSearch(New Search.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False), ">=", lowerBound, DbType.Int32))
+				searchGroup.AddItemToSearch(New Search.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False), "<=", upperBound, DbType.Int32))
 
 			End If
 		End If
@@ -515,7 +515,7 @@ Public Class ConnectionPath
 		dT.Constraints.Clear()
 		' An import row describes a span of path numbers rather than one path, so SeqNo gives
 		' way to inclusive Range_Start and Range_End columns.
-		dT.Columns.Remove(schPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False))
+		dT.Columns.Remove(schPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False))
 		dT.Columns.Add(Range_Start, GetType(Integer))
 		dT.Columns.Add(Range_End, GetType(Integer))
 
@@ -552,7 +552,7 @@ Public Class ConnectionPath
 					Select Case colName
 						Case "GUID"
 							drInsert.Item("GUID") = Guid.NewGuid
-						Case schPath.Fn(Schema.ConnectionPath.Fields.SeqNo, False)
+						Case schPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)
 							drInsert.Item(col) = i
 						Case Else
 							' Columns the import table lacks are left null on the new row.

@@ -1046,7 +1046,7 @@ Friend Class Connectivity
         Dim dropName As String = DropDowns.DropDownTableName(schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID))
         Dim schConnectionPath As New Schema.ConnectionPath()
 
-        Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schConnectionPath.Fn(Schema.ConnectionPath.Fields.GUID, False), New String() {schConnectionPath.Fn(Schema.ConnectionPath.Fields.PathName, False)}, schConnectionPath.TableName, True)
+        Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schConnectionPath.Fn(Schema.ConnectionPath.Fields.GUID, False), New String() {schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)}, schConnectionPath.TableName, True)
 
         daoDropCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schConnectionPath.TableName, schConnectionPath.Fn(Schema.ConnectionPath.Fields.GUID, False), schCrossPath.ViewName, schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionPathGUID), False, Nothing, False))
         daoDropCmd.AddRawSQLText(" WHERE ")
@@ -2491,8 +2491,8 @@ Friend Class Connectivity
             End If
 
             Dim drConnectionPath As DataRow = dtConnectionPath.Rows(0)
-            ' PathName is read as an Integer, so a value that is not numeric makes CInt throw.
-            Dim pathName As Integer = CInt(drConnectionPath.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.PathName, False)))
+            ' Path_Number is read as an Integer.
+            Dim pathName As Integer = CInt(drConnectionPath.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False)))
             Dim connectionGroupGuid As Guid = CType(drConnectionPath.Item(schConnectionPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False)), Guid)
 
             Dim schConnectionGroup As New Schema.ConnectionGroup

@@ -325,7 +325,7 @@ Public Class DropDowns
 
                    Case View.ConnectivityPathList.ViewNameShared & "." & View.ConnectivityPathList.Fields.ConnectionPathGUID.ToString
                        If p_modelState.HashTable.ContainsKey("ImportConstant_CrossConnect") AndAlso CBool(p_modelState.HashTable("ImportConstant_CrossConnect")) Then
-                           BuildDbDropDown(dCol.ColumnName, Schema.ConnectionPath.TblName, Schema.ConnectionPath.Fields.ConnectionPathGUID.ToString, Schema.ConnectionPath.Fields.PathName.ToString)
+                           BuildDbDropDown(dCol.ColumnName, Schema.ConnectionPath.TblName, Schema.ConnectionPath.Fields.GUID.ToString, Schema.ConnectionPath.Fields.Path_Number.ToString)
                            Display.Properties.ColumnIsDropdown(dCol) = True
                            hasDto = True
                        End If

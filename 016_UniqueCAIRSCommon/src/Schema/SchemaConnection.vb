@@ -164,13 +164,10 @@ Namespace Schema
             BoxDetailGUID
             Connection1
             Guid_ConnectionGroup
-            SeqNo
             BindingPostNumber
             ConnectionIndex
             ConnectionGroup
             ID
-            PathCount
-            ConnectionPathGUID
             Connection_Path_Name
         End Enum
     End Class
