@@ -174,7 +174,7 @@ Friend Partial Class BillExecution
             ' The join is only added when grouping by type of service, since that column comes
             ' from the call types table.
             If schCallSummary.FieldDef.HasTypeOfServiceGUIDField Then
-                sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCallRecord.TableName, schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType, False), scHCallTypes.TableName, scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.CallType, False), True, Nothing))
+                sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCallRecord.TableName, schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType, False), scHCallTypes.TableName, scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type, False), True, Nothing))
             Else
                 sqlBuilder.AddRawSQLText(schCallRecord.TableName)
             End If

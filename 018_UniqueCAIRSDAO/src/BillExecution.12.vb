@@ -146,7 +146,7 @@ Partial Class BillExecution
                 Dim calltypeaddedonce As Boolean = False
 
                 For Each row As DataRow In dtblList.Rows
-                    calltype = CStr(row(tblBilledHistoryRecord.Fn(Schema.UCE_CallTypes.Fields.CallType)))
+                    calltype = CStr(row(tblBilledHistoryRecord.Fn(Schema.UCE_CallTypes.Fields.Call_Type)))
                     ' OR goes only between terms, never before the first one.
                     If calltypeaddedonce Then
                         sqlBuilder.AddRawSQLText(" OR ")
@@ -184,7 +184,7 @@ Partial Class BillExecution
                 .AddRawSQLText("SELECT ")
                 .AddRawSQLText(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountGUID, True))
                 .AddRawSQLText(", ")
-                .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.CallType, True))
+                .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.Call_Type, True))
                 .AddRawSQLText(" FROM ")
                 .AddRawSQLText(tblBilledHistoryRecord.TableName)
                 .AddRawSQLText(" INNER JOIN ")
@@ -192,7 +192,7 @@ Partial Class BillExecution
                 .AddRawSQLText(" ON ")
                 .AddRawSQLText(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.CallTypeGUID, True))
                 .AddRawSQLText(" = ")
-                .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.CallTypeGUID, True))
+                .AddRawSQLText(tblCallTypes.Fn(Schema.UCE_CallTypes.Fields.GUID, True))
                 .AddRawSQLText(" WHERE ")
                 .AddSQLExpression(tblBilledHistoryRecord.Fn(BillingAccountCallTypeReimbursableAssoc.Fields.BillingAccountGUID), "=", accountGuid)
             End With

@@ -81,7 +81,7 @@ Partial Class BillExecution
 
                 Dim sFieldBillingAccountGUID = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID)
                 Dim sFieldExclude = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.Exclude_From_Bill)
-                Dim sFieldCallTypeName = myCallType.Fn(Schema.UCE_CallTypes.Fields.CallType)
+                Dim sFieldCallTypeName = myCallType.Fn(Schema.UCE_CallTypes.Fields.Call_Type)
 
                 myBuilder.AddRawSQLText("SELECT ")
                 myBuilder.AddRawSQLText(sFieldBillingAccountGUID)
@@ -131,7 +131,7 @@ Partial Class BillExecution
 
                 Dim sFieldBillingAccountGUID = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID)
                 Dim sFieldReimburse = mySchema.Fn(Schema.BillingAccountExcludeCallTypes.Fields.Exclude_From_Bill)
-                Dim sFieldCallTypeName = myCallType.Fn(Schema.UCE_CallTypes.Fields.CallType)
+                Dim sFieldCallTypeName = myCallType.Fn(Schema.UCE_CallTypes.Fields.Call_Type)
 
                 myBuilder.AddRawSQLText("SELECT ")
                 myBuilder.AddRawSQLText(sFieldBillingAccountGUID)

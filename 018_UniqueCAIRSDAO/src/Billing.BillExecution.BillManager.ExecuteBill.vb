@@ -373,7 +373,7 @@ Partial Friend Class BillExecution
             Private Sub LoadDoNotBillCallTypeList()
                 Dim ctSchema As New Common.Schema.UCE_CallTypes
                 Dim ctColSCallTypeAuto As String = ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.CallTypeAutoBill)
-                Dim ctColSCallType As String = ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.CallType)
+                Dim ctColSCallType As String = ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type)
 
                 'only callType doesn't have access to do not bill
                 Dim searchItem As Search.Item =
@@ -416,13 +416,13 @@ Partial Friend Class BillExecution
                 Dim schCT As New Common.Schema.UCE_CallTypes
 
                 cmd.AddSelectClause()
-                cmd.AddRawSQLText(schCT.Fn(Common.Schema.UCE_CallTypes.Fields.CallType))
+                cmd.AddRawSQLText(schCT.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type))
                 cmd.AddCommaToSQLText()
                 cmd.AddRawSQLText(schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.CallTypeAutoBill))
                 cmd.AddFromClause()
 
                 cmd.AddInnerJoin(schGACT.TableName, schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.CallTypeGUID),
-                                 schCT.TableName, schCT.Fn(Common.Schema.UCE_CallTypes.Fields.UCE_CallTypesID), True, Nothing, False)
+                                 schCT.TableName, schCT.Fn(Common.Schema.UCE_CallTypes.Fields.GUID), True, Nothing, False)
 
                 cmd.AddWhereClause()
                 cmd.AddSQLExpression(schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.BillingAccountGUID), "=", BillingAccountGuid, DbType.Guid)
@@ -435,7 +435,7 @@ Partial Friend Class BillExecution
                         ' A null or unparseable flag counts as False, so that call type is
                         ' removed. Removing a call type not in the set has no effect.
                         Dim CTAutoBill As Boolean = ConvHelper.TryBoolean(dr(schGACT.Fn(Common.Schema.BillingAccountExcludeCallTypes.Fields.CallTypeAutoBill)), False)
-                        Dim CT As String = StringManip.ObjectToString(dr(schCT.Fn(Common.Schema.UCE_CallTypes.Fields.CallType)))
+                        Dim CT As String = StringManip.ObjectToString(dr(schCT.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type)))
 
                         ' Duplicate rows for the same call type resolve by row order, because the
                         ' last row read decides.
@@ -454,7 +454,7 @@ Partial Friend Class BillExecution
                 Dim ctSchema As New Common.Schema.UCE_CallTypes
                 Dim tosSchema As New Common.Schema.TypeOfService
 
-                Dim ctColCallType As String = ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.CallType)
+                Dim ctColCallType As String = ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type)
                 Dim tosColReimbursable As String = tosSchema.Fn(Common.Schema.TypeOfService.Fields.Reimbursable)
 
                 'CallTypes X TypeOfService(IsReimbursable) == True
@@ -467,7 +467,7 @@ Partial Friend Class BillExecution
                 cmd.AddRawSQLText(ctColCallType)
                 cmd.AddFromClause()
                 cmd.AddRawSQLText(ADOMod.SQLInnerJoin(tosSchema.TableName, tosSchema.Fn(Common.Schema.TypeOfService.Fields.UCE_CallTypesID),
-                                                      ctSchema.TableName, ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.UCE_CallTypesID),
+                                                      ctSchema.TableName, ctSchema.Fn(Common.Schema.UCE_CallTypes.Fields.GUID),
                                                       True, Nothing, False))
                 cmd.AddWhereClause()
                 cmd.AddSQLExpression(searchItem)
@@ -497,7 +497,7 @@ Partial Friend Class BillExecution
                 Dim schCT As New Common.Schema.UCE_CallTypes
                 Dim schTOS As New Common.Schema.TypeOfService
 
-                Dim ctColCallType As String = schCT.Fn(Common.Schema.UCE_CallTypes.Fields.CallType)
+                Dim ctColCallType As String = schCT.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type)
                 Dim tosColIsReimbursable As String = schTOS.Fn(Common.Schema.TypeOfService.Fields.Reimbursable)
 
                 Dim daoi As IDAOManager = DAOFactory.CreateGeneralDAOManager(Nothing)
@@ -509,7 +509,7 @@ Partial Friend Class BillExecution
                 cmd.AddFromClause()
 
                 cmd.AddInnerJoin(schBAC.TableName, schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.CallTypeGUID),
-                                 schCT.TableName, schCT.Fn(Common.Schema.UCE_CallTypes.Fields.UCE_CallTypesID),
+                                 schCT.TableName, schCT.Fn(Common.Schema.UCE_CallTypes.Fields.GUID),
                                  True, Nothing, False)
                 cmd.AddInnerJoin(schBAC.TableName, schBAC.Fn(Common.Schema.BillingAccountCallTypeReimbursableAssoc.Fields.TypeOfServiceGUID),
                                  schTOS.TableName, schTOS.Fn(Common.Schema.TypeOfService.Fields.GUID),

@@ -589,7 +589,7 @@ Public Class RepriceCallsRequest
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.CallTypesGUID, True) & " FROM UCE_CallTypes")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.GUID, True) & " FROM UCE_CallTypes")
                 DAOBuilder.AddRawSQLText(" WHERE ")
                 DAOBuilder.AddSQLExpression(m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.Call_Record_Type), "=", String.Empty, DbType.String)
 

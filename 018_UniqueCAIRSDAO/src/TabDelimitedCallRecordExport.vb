@@ -180,7 +180,7 @@ Friend Class TabDelimitedCallRecordExport
 
 		Protected Overrides Sub ConfigureBuilder(sqlBuilder As ICommandBuilder)
 			sqlBuilder.AddSelectClause()
-			sqlBuilder.AddRawSQLText(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.CallType))
+			sqlBuilder.AddRawSQLText(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type))
 			sqlBuilder.AddCommaToSQLText()
 			sqlBuilder.AddRawSQLText(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Type_of_Service_Name))
 			sqlBuilder.AddCommaToSQLText()
@@ -200,7 +200,7 @@ Friend Class TabDelimitedCallRecordExport
 				' An empty result leaves the dictionary empty, so no cost is left out and no
 				' type of service is shown.
 				If dr.HasRows Then
-					Dim ordCallType = dr.GetOrdinal(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.CallType))
+					Dim ordCallType = dr.GetOrdinal(Me.SchCallType.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type))
 					Dim ordTypeOfService = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Type_of_Service_Name))
 					Dim ordMissionFunded = dr.GetOrdinal(Me.SchTypeOfService.Fn(Common.Schema.TypeOfService.Fields.Mission_Funded))
 

@@ -1359,7 +1359,7 @@ Public Class UCE_CustomActions
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("SELECT " & m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.GUID, True) & " FROM UCE_CallTypes")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.CallType), "=", String.Empty, DbType.String)
+                    .AddSQLExpression(m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type), "=", String.Empty, DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
@@ -2053,10 +2053,10 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_CallTypes")
-                    .AddRawSQLText("(" & m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.CallType, False) & ",")
+                    .AddRawSQLText("(" & m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type, False) & ",")
                     .AddRawSQLText(m_schCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Pricing, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypes.Fields.CallType.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypes.Fields.Call_Type.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(",'FALSE')")
                     m_dbCmd = .BuildDbCommand()
                 End With

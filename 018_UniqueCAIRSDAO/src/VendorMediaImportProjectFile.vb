@@ -1920,7 +1920,7 @@ Public Class VendorMediaImportProjectFile
         Dim itm As New Item("GUID", "=", p_defaultCallTypeGUID, DbType.Guid)
         Dim dt As DataTable = DoSelectWithoutDisplay(callTypeTable.TableName, itm, True)
         If dt.Rows.Count > 0 Then
-            Dim fldCallTypeName As String = callTypeTable.Fn(Schema.UCE_CallTypes.Fields.CallType)
+            Dim fldCallTypeName As String = callTypeTable.Fn(Schema.UCE_CallTypes.Fields.Call_Type)
             Return dt.Rows(0)(fldCallTypeName).ToString
         Else
             Return String.Empty

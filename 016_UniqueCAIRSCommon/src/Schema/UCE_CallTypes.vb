@@ -167,12 +167,9 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         TYPE
         CallType
         TypeofService
-        CallTypesGUID
         Call_Record_Type
-        CallTypeGUID
         Pricing
         CallTypeAutoBill
-        UCE_CallTypesID
         _Customer_Visibility
     End Enum
 End Class
