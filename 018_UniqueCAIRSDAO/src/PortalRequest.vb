@@ -556,7 +556,7 @@ Public Class PortalRequest : Inherits DAOBase
     cb.AddRawSQLText($" FROM {workPackage.TableName}
             WHERE {workPackage.Fn(Common.Schema.WorkPackage.Fields.ProjectGUID, True)} = '{myProject.GUID}' 
             AND {workPackage.Fn(Common.Schema.WorkPackage.Fields.RejectedDate)} IS NULL 
-            AND {workPackage.Fn(Common.Schema.WorkPackage.Fields.CanceledDate)} IS NULL")
+            AND {workPackage.Fn(Common.Schema.WorkPackage.Fields.Cancel_Date)} IS NULL")
 
     Using cmd = cb.BuildDbCommand(True)
       ' A null scalar counts as 0, so a project with no packages may be closed.

@@ -646,7 +646,7 @@ Public Class WorkOrder
         Dim da As New DAOHelper(Nothing, Nothing, Nothing)
         ' Reports whether any WorkPackage row references this order, alongside the package
         ' object loaded above.
-        Dim thereIsPackage As Boolean = RecordInUse(da, WOGuid, "WorkPackage", WorkPackage.Fields.WorkOrderGUID.ToString)
+        Dim thereIsPackage As Boolean = RecordInUse(da, WOGuid, "WorkPackage", WorkPackage.Fields.OrderGUID.ToString)
         p_modelState.HashTable.Add("HasPackages", thereIsPackage)
 
         p_modelState.HashTable.Add("DataSet", dsWorkOrder)

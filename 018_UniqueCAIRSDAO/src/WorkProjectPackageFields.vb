@@ -98,9 +98,9 @@ Public Class WorkProjectPackageFields
         sql.AddRawSQLText("Update " & schWorkPackage.TableName)
         sql.AddRawSQLText(" Set ")
         ' Every package of this work order gets the completed date, not just a single package.
-        sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.PackageCompletedDate, False), "=", dtCancelDate, DbType.Date)
+        sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.Completion_Date, False), "=", dtCancelDate, DbType.Date)
         sql.AddRawSQLText(" WHERE ")
-        sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.WorkOrderGUID, False), "=", guidWorkOrder, DbType.Guid)
+        sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.OrderGUID, False), "=", guidWorkOrder, DbType.Guid)
         cmd = sql.BuildDbCommand(True)
         ' This update has to run before the project check below; otherwise the packages of this
         ' work order would still count as open, and the project would not close.
@@ -113,7 +113,7 @@ Public Class WorkProjectPackageFields
         sql.AddRawSQLText("SELECT " & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.ProjectGUID, False))
         sql.AddRawSQLText(" FROM " & schWorkPackage.TableName)
         sql.AddRawSQLText(" WHERE ")
-        sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.WorkOrderGUID, False), "=", guidWorkOrder, DbType.Guid)
+        sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.OrderGUID, False), "=", guidWorkOrder, DbType.Guid)
 
         cmd = sql.BuildDbCommand(True)
         ' ExecuteScalar returns only the first row, so if several packages share the work order,
@@ -126,9 +126,9 @@ Public Class WorkProjectPackageFields
         'package cancel dates or package completion dates
         '*******************************************************************************
         sql.Reset()
-        sql.AddRawSQLText("SELECT " & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.WorkPackageDefinitionGUID, False))
-        sql.AddRawSQLText("," & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.PackageCompletedDate, False))
-        sql.AddRawSQLText("," & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.PackageCancelDate, False))
+        sql.AddRawSQLText("SELECT " & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.PackageGUID, False))
+        sql.AddRawSQLText("," & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.Completion_Date, False))
+        sql.AddRawSQLText("," & schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.Cancel_Date, False))
         sql.AddRawSQLText(" FROM " & schWorkPackage.TableName)
         sql.AddRawSQLText(" WHERE ")
         sql.AddSQLExpression(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.ProjectGUID, False), "=", guidProject, DbType.Guid)
@@ -140,8 +140,8 @@ Public Class WorkProjectPackageFields
         ' result still goes on to the close call.
         blnCloseProject = True
         For Each drPACKAGE As DataRow In dst.Tables(0).Rows
-            If drPACKAGE(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.PackageCompletedDate, False)) Is DBNull.Value AndAlso _
-                drPACKAGE(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.PackageCancelDate, False)) Is DBNull.Value Then
+            If drPACKAGE(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.Completion_Date, False)) Is DBNull.Value AndAlso _
+                drPACKAGE(schWorkPackage.Fn(UNI.Schema.WorkPackage.Fields.Cancel_Date, False)) Is DBNull.Value Then
                 blnCloseProject = False
                 Exit For
             End If
@@ -185,7 +185,7 @@ Public Class WorkProjectPackageFields
             '*********************************************
             sql.AddRawSQLText("Update " & schWorkPack.TableName)
             sql.AddRawSQLText(" Set ")
-            sql.AddSQLExpression(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageCancelDate, False), "=", dtCancelDate, DbType.Date)
+            sql.AddSQLExpression(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.Cancel_Date, False), "=", dtCancelDate, DbType.Date)
             sql.AddRawSQLText(" WHERE ")
             sql.AddSQLExpression(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.GUID, False), "=", guidCurrentPackage, DbType.Guid)
 
@@ -200,9 +200,9 @@ Public Class WorkProjectPackageFields
         'Look at all packages within this project to see if all of them have 
         'package cancel dates or package completion dates
         '*******************************************************************************
-        sql.AddRawSQLText("SELECT " & schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.WorkPackageDefinitionGUID, False))
-        sql.AddRawSQLText("," & schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageCompletedDate, False))
-        sql.AddRawSQLText("," & schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageCancelDate, False))
+        sql.AddRawSQLText("SELECT " & schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageGUID, False))
+        sql.AddRawSQLText("," & schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.Completion_Date, False))
+        sql.AddRawSQLText("," & schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.Cancel_Date, False))
         sql.AddRawSQLText(" FROM " & schWorkPack.TableName)
         sql.AddRawSQLText(" WHERE ")
         sql.AddSQLExpression(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.ProjectGUID, False), "=", guidOriginalProject, DbType.Guid)
@@ -211,8 +211,8 @@ Public Class WorkProjectPackageFields
         dst = db.DB.ExecuteDataSet(cmd)
         blnCloseProject = True
         For Each drPACKAGE As DataRow In dst.Tables(0).Rows
-            If drPACKAGE(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageCompletedDate, False)) Is DBNull.Value AndAlso _
-                drPACKAGE(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageCancelDate, False)) Is DBNull.Value Then
+            If drPACKAGE(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.Completion_Date, False)) Is DBNull.Value AndAlso _
+                drPACKAGE(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.Cancel_Date, False)) Is DBNull.Value Then
                 blnCloseProject = False
                 Exit For
             End If
@@ -245,7 +245,7 @@ Public Class WorkProjectPackageFields
         sql.AddRawSQLText("Update " & schWorkPack.TableName)
         ' NULL is written as literal SQL text, and only the package GUID is a parameter. The
         ' completed date is left as it is.
-        sql.AddRawSQLText(String.Format(" Set {0} = NULL", schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.PackageCancelDate, False)))
+        sql.AddRawSQLText(String.Format(" Set {0} = NULL", schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.Cancel_Date, False)))
         sql.AddRawSQLText(" WHERE ")
         sql.AddSQLExpression(schWorkPack.Fn(UNI.Schema.WorkPackage.Fields.GUID, False), "=", guidPackage, DbType.Guid)
 
@@ -580,7 +580,7 @@ Public Class WorkProjectPackageFields
         If orderGUID = Guid.Empty Then
             orderGUID = GuidHelper.ObjectToGuid _
                 (ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "WorkPackage", _
-                UNI.Schema.WorkPackage.Fields.WorkOrderGUID.ToString, workPackageGUID, "GUID", False))
+                UNI.Schema.WorkPackage.Fields.OrderGUID.ToString, workPackageGUID, "GUID", False))
             ' A package without a work order has nothing to copy to, so the method stops here.
             If orderGUID = Guid.Empty Then Exit Sub
         End If
@@ -605,7 +605,7 @@ Public Class WorkProjectPackageFields
             ' the one found for the last row.
             orderGUID = GuidHelper.ObjectToGuid _
                 (ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "WorkPackage", _
-                UNI.Schema.WorkPackage.Fields.WorkOrderGUID.ToString, guidConfigID, "GUID", False))
+                UNI.Schema.WorkPackage.Fields.OrderGUID.ToString, guidConfigID, "GUID", False))
 
 
             '*******************************************************************************
@@ -698,7 +698,7 @@ Public Class WorkProjectPackageFields
         Dim db As New DAOHelper(Nothing, Nothing, Nothing)
 
         Dim CONNGUID As System.Guid = GuidHelper.ObjectToGuid _
-            (ExecuteScalarByRecord(db, "WorkPackage", UNI.Schema.WorkPackage.Fields.WorkPackageDefinitionGUID.ToString, guidWORKPACKAGEFIELDS, "GUID", False))
+            (ExecuteScalarByRecord(db, "WorkPackage", UNI.Schema.WorkPackage.Fields.PackageGUID.ToString, guidWORKPACKAGEFIELDS, "GUID", False))
 
         '*********************************
         'Enable Portal Edit , if configuration is from PORTAL

@@ -207,11 +207,8 @@ Partial Public Class WorkPackage
         Authorization_Code_Guid
         Cell_Phone_Guid
         General_Task_GUID
-        PackageCompletedDate
-        WorkPackageDefinitionGUID
         PackageCancelDate
         RejectedDate
-        CanceledDate
         ConfigPackageGUID
         OrderNumber
         Name
