@@ -393,7 +393,7 @@ Partial Friend Class BillExecution
             Dim bac As New CAIRS.Common.Schema.BillingAccountOrgAssoc
             Dim org As New CAIRS.Common.Schema.OrgData
 
-            Dim fnOrgName As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.Name)
+            Dim fnOrgName As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.Organization_Name)
             Dim fnOrgLevel As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.LevelNum)
 
             bldr.AddRawSQLText("SELECT ")
@@ -401,7 +401,7 @@ Partial Friend Class BillExecution
             bldr.AddCommaToSQLText()
             bldr.AddRawSQLText(fnOrgLevel)
             bldr.AddRawSQLText(" FROM ")
-            bldr.AddRawSQLText(ADOMod.SQLInnerJoin(bac.TableName, bac.Fn(CAIRS.Common.Schema.BillingAccountOrgAssoc.Fields.OrganizationGUID), org.TableName, org.Fn(CAIRS.Common.Schema.OrgData.Fields.OrgDataGUID), True))
+            bldr.AddRawSQLText(ADOMod.SQLInnerJoin(bac.TableName, bac.Fn(CAIRS.Common.Schema.BillingAccountOrgAssoc.Fields.OrganizationGUID), org.TableName, org.Fn(CAIRS.Common.Schema.OrgData.Fields.GUID), True))
             bldr.AddRawSQLText(" WHERE ")
             bldr.AddSQLExpression(bac.Fn(CAIRS.Common.Schema.BillingAccountOrgAssoc.Fields.BillingAccountGUID, True), "=", "BACGuid", bacGuid, DbType.Guid, True)
             ' Ordering by level and then name lets the loop below stop at the first larger

@@ -42,7 +42,7 @@ Partial Friend Class BillExecution
 
             ' Joins the organization code and name with a ' ~~~ ' separator using + string
             ' concatenation in SQL; if either part is NULL the whole value is NULL.
-            Dim caseExpression As String = schOrgData.Fn(OrgData.Fields.Code) & " + ' ~~~ ' + " & schOrgData.Fn(OrgData.Fields.Name)
+            Dim caseExpression As String = schOrgData.Fn(OrgData.Fields.Code) & " + ' ~~~ ' + " & schOrgData.Fn(OrgData.Fields.Organization_Name)
 
             result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Note)))
             result.Add(DAODataCommand.SelectField.CreateMatching(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.Adjustment_Date)))
@@ -69,7 +69,7 @@ Partial Friend Class BillExecution
             ' organization; those columns come back NULL.
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.SiteGUID, True), schSite.TableName, schSite.Fn(Common.Schema.Site.Fields.GUID))
             cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.TypeOfServiceGUID, True), schTos.TableName, schTos.Fn(Common.Schema.TypeOfService.Fields.GUID), False)
-            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrganizationGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.OrgDataGUID), False)
+            cmdBuilder.AddLeftOuterJoin(schAdjustment.TableName, schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.OrganizationGUID, True), schOrgData.TableName, schOrgData.Fn(OrgData.Fields.GUID), False)
             cmdBuilder.AddWhereClause()
             ' Only adjustments of the current bill are exported.
             cmdBuilder.AddSQLExpression(schAdjustment.Fn(Common.Schema.BillingAccountAdjustment.Fields.BilledHistoryGUID), "=", m_helpBillRecord.Values.BilledHistoryGUID, DbType.Guid)

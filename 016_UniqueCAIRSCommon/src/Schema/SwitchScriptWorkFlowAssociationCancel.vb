@@ -419,10 +419,6 @@ Namespace Schema
             Message
             Origination
             DateTime
-            Data
-            Switch
-            User
-            DateLogged
         End Enum
     End Class
 
