@@ -175,7 +175,7 @@ Public Class CiscoPhone
                     ({38} IS NOT NULL) AND ({39} IS NULL) AND
                     ({40} IS NULL)) AS {41} ON {42} = {43}
         WHERE {44} = '{45}'",
-												  obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.GUID, True), obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.ProductID, True), obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.SetName, True), obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.Description, True),
+												  obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.GUID, True), obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.PhoneModelGUID, True), obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.Device_Name, True), obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.Description, True),
 												  obj.CiscoButton.Fn(Schema.CiscoButton.Fields.Label, True), obj.CiscoDirectory.Fn(Schema.CiscoDirectory.Fields.Directory_Number, True), obj.CrossConnect.Fn(Schema.CrossConnect.Fields.FromCkt, True), obj.ActiveAccounts_AccountGuid, obj.AccountGuid, obj.ActiveAccounts_SubscriberGuid,
 												  obj.CiscoPhone.TableName, obj.CiscoButton.TableName, obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.GUID, True), obj.CiscoButton.Fn(Schema.CiscoButton.Fields.CiscoPhoneGUID, True), obj.CiscoDirectory.TableName, obj.CiscoButton.Fn(Schema.CiscoButton.Fields.CiscoDirectoryGUID, True), obj.CiscoDirectory.Fn(Schema.CiscoDirectory.Fields.GUID, True),
 												  obj.Assignment.TableName, obj.CiscoPhone.Fn(Schema.CiscoPhone.Fields.GUID, True), obj.Assignment.Fn(Schema.Assignment.Fields.CiscoSetGUID, True), obj.CrossConnect.TableName, obj.Assignment.Fn(Schema.Assignment.Fields.GUID, True), obj.CrossConnect.Fn(Schema.CrossConnect.Fields.AssignmentGUID, True),

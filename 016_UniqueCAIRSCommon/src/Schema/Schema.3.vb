@@ -246,8 +246,6 @@ Namespace Schema
           [Interface]
           SelPhoneTemplate
           SelDeviceSecurityProfile
-          ProductID
-          SetName
       End Enum
   End Class
 
