@@ -1230,13 +1230,13 @@ Public Class ConfiguredSetButtonDetails
                 Dim cmdBuilderSelect As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
                 '  Create the Sql statement
-                cmdBuilderSelect.AddRawSQLText("SELECT DISTINCT " & Me.SchViewSetDevice.Fn(View.SetDevice.Fields.SetDevice_BaseSetTypeGUID, True) & " FROM " &
+                cmdBuilderSelect.AddRawSQLText("SELECT DISTINCT " & Me.SchViewSetDevice.Fn(View.SetDevice.Fields.Base_Set_Type, True) & " FROM " &
                                                                     Me.SchViewSetDevice.ViewName &
                                                  " INNER JOIN " & Me.SchViewSetTypeBySwitchGUID.ViewName &
                                                                     " ON " &
-                                                                    SchViewSetDevice.Fn(View.SetDevice.Fields.SetDevice_BaseSetTypeGUID, True) & " = " & SchViewSetTypeBySwitchGUID.Fn(View.SetTypeBySwitchGUID.Fields.GUID, True) &
-                                                 " WHERE " & Me.SchViewSetDevice.Fn(View.SetDevice.Fields.SetTypeGUID, True) & " = ")
-                cmdBuilderSelect.AddSQLParameter(SchViewSetDevice.Fn(View.SetDevice.Fields.SetTypeGUID, False), Guid.Empty, DbType.Guid)
+                                                                    SchViewSetDevice.Fn(View.SetDevice.Fields.Base_Set_Type, True) & " = " & SchViewSetTypeBySwitchGUID.Fn(View.SetTypeBySwitchGUID.Fields.GUID, True) &
+                                                 " WHERE " & Me.SchViewSetDevice.Fn(View.SetDevice.Fields.GUID, True) & " = ")
+                cmdBuilderSelect.AddSQLParameter(SchViewSetDevice.Fn(View.SetDevice.Fields.GUID, False), Guid.Empty, DbType.Guid)
 
                 cmdBuilderSelect.AddRawSQLText(" AND " & Me.SchViewSetTypeBySwitchGUID.Fn(View.SetTypeBySwitchGUID.Fields.SwitchGUID, True) & " = ")
                 cmdBuilderSelect.AddSQLParameter(SchViewSetTypeBySwitchGUID.Fn(View.SetTypeBySwitchGUID.Fields.SwitchGUID, False), Guid.Empty, DbType.Guid)

@@ -383,7 +383,7 @@ Private Function Do_GetSet(setGuid As Guid, switchType As Integer, privs As Priv
         Dim item As New Search.Item(setView.Fn(View.SetDevice.Fields.guid, False), "=", setView.Fn(View.SetDevice.Fields.guid, False), setGuid, DbType.Guid)
         myGroup.AddItemToSearch(item)
 
-        item = New Search.Item(setView.Fn(View.SetDevice.Fields.SwitchTypeGuid, False), "=", setView.Fn(View.SetDevice.Fields.SwitchTypeGuid, False), switchType, DbType.Int32)
+        item = New Search.Item(setView.Fn(View.SetDevice.Fields.SwitchType, False), "=", setView.Fn(View.SetDevice.Fields.SwitchType, False), switchType, DbType.Int32)
         myGroup.AddItemToSearch(item)
 
         Dim ds As DataSet = dbHelper.BuildDisplayDataByUserPrivileges("SetDevice.Select", privs, myGroup)
@@ -555,7 +555,7 @@ Friend Shared Function GetSetTypeFeatureCategory(setTypeGuid As Guid) As Feature
     Dim setDeviceView As New View.SetDevice
 
     'select the category from the set device view by setTypeGuid
-    builder.AddRawSQLText("SELECT " & setDeviceView.Fn(View.SetDevice.Fields.CategoryGUID) & " FROM " & setDeviceView.ViewName & " WHERE ")
+    builder.AddRawSQLText("SELECT " & setDeviceView.Fn(View.SetDevice.Fields.Set_Category) & " FROM " & setDeviceView.ViewName & " WHERE ")
     builder.AddSQLExpression(setDeviceView.Fn(View.SetDevice.Fields.guid), "=", setTypeGuid, DbType.Guid)
 
     Dim cmd = builder.BuildDbCommand

@@ -153,7 +153,7 @@ Partial Public Class SwitchSync
                     ' "<module column>='g' AND <count column>=2".
                     If Not ExpansionModuleName Is Nothing AndAlso Not ExpansionName = "" Then
                         expr = CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID.ToString & "='" & expansionGUID.ToString & "' AND " & _
-                                 CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount.ToString & "=" & setCount
+                                 CAIRS.Common.Schema.View.SetDevice.Fields.Expansion_Module_Count.ToString & "=" & setCount
                     Else
                         ' In a DataTable.Select expression, IsNull(col, 'NULL') = 'NULL'
                         ' matches rows where the module column is null, meaning set types with
@@ -193,7 +193,7 @@ Partial Public Class SwitchSync
                             If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.ExpansionModuleName.ToString) Then
                                 syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.ExpansionModuleName.ToString)
                             End If
-                            setBtnData(CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.DeviceCountGUID.ToString) = correctset(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount.ToString)
+                            setBtnData(CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.DeviceCountGUID.ToString) = correctset(CAIRS.Common.Schema.View.SetDevice.Fields.Expansion_Module_Count.ToString)
                             If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount.ToString) Then
                                 syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount.ToString)
                             End If
@@ -229,10 +229,10 @@ Partial Public Class SwitchSync
             Dim view As New CAIRS.Common.Schema.View.SetDevice
             Dim viewSTBS As New CAIRS.Common.Schema.View.SetTypeBySwitchGUID
 
-            sqlBuilder.AddRawSQLText("SELECT DISTINCT " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount, True) & " FROM " & view.ViewName & " INNER JOIN " &
-                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.GUID, True) & " WHERE " & _
-                view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeName, True) & " = ")
-            sqlBuilder.AddSQLParameter(view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeName, False), setName, DbType.String)
+            sqlBuilder.AddRawSQLText("SELECT DISTINCT " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.GUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.Expansion_Module_Count, True) & " FROM " & view.ViewName & " INNER JOIN " &
+                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.GUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.GUID, True) & " WHERE " & _
+                view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.Set_Type_Name, True) & " = ")
+            sqlBuilder.AddSQLParameter(view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.Set_Type_Name, False), setName, DbType.String)
             sqlBuilder.AddRawSQLText(" AND " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SwitchGUID, True) & " = ")
             sqlBuilder.AddSQLParameter(viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SwitchGUID, False), switchGuid, DbType.Guid)
 
@@ -254,10 +254,10 @@ Partial Public Class SwitchSync
             Dim view As New CAIRS.Common.Schema.View.SetDevice
             Dim viewSTBS As New CAIRS.Common.Schema.View.SetTypeBySwitchGUID
 
-            sqlBuilder.AddRawSQLText("SELECT DISTINCT " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.DeviceCount, True) & " FROM " & view.ViewName & " INNER JOIN " &
-                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.GUID, True) & " WHERE " & _
-                view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeCommonName, True) & " = ")
-            sqlBuilder.AddSQLParameter(view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeCommonName, False), setName, DbType.String)
+            sqlBuilder.AddRawSQLText("SELECT DISTINCT " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.GUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.ExpansionModuleGUID, True) & "," & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.Expansion_Module_Count, True) & " FROM " & view.ViewName & " INNER JOIN " &
+                viewSTBS.ViewName & " ON " & view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.GUID, True) & " = " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.GUID, True) & " WHERE " & _
+                view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.Name_In_Switch, True) & " = ")
+            sqlBuilder.AddSQLParameter(view.Fn(CAIRS.Common.Schema.View.SetDevice.Fields.Name_In_Switch, False), setName, DbType.String)
             sqlBuilder.AddRawSQLText(" AND " & viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SwitchGUID, True) & " = ")
             sqlBuilder.AddSQLParameter(viewSTBS.Fn(CAIRS.Common.Schema.View.SetTypeBySwitchGUID.Fields.SwitchGUID, False), switchGuid, DbType.Guid)
 

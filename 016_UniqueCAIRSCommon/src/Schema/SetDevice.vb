@@ -72,12 +72,7 @@ Partial Public Class View
 		    SetTypeCategoryID
 		    TypeCat
 		    Category
-		    SwitchTypeGuid
-		    CategoryGUID
-		    SetDevice_BaseSetTypeGUID
 		    DeviceCount
-		    SetTypeName
-		    SetTypeCommonName
 		    SwitchGUID
 		    DataSame
 		    Port_Name
