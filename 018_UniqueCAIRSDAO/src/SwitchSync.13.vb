@@ -393,9 +393,9 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        ' Finds the set that sits on a port. portGUID is compared with the PortDetail_GUID column,
+        ' Finds the set that sits on a port. portGUID is compared with the PortGUID column,
         ' not with the set's own GUID.
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetMain.Fields.PortDetail_GUID, False), "=", portGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetMain.Fields.PortGUID, False), "=", portGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -421,7 +421,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetType_GUID, False), "=", setTypeGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetTypeGUID, False), "=", setTypeGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -434,9 +434,9 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetType_GUID, False), "=", setTypeGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetTypeGUID, False), "=", setTypeGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.SetNameInSwitch, False), "=", setNameInSwitch, DbType.String)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetTemplate.Fields.Set_Name_In_Switch, False), "=", setNameInSwitch, DbType.String)
         theCommandBuilder.AddRawSQLText(" )")
         Return theCommandBuilder.BuildDbCommand(True)
     End Function

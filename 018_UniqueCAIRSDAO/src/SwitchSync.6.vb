@@ -314,8 +314,8 @@ Partial Public Class SwitchSync
 
         For Each row As DataRow In dtTemplates.Rows
             STGuid = CType(row(schSetTemplate.Fn(Schema.SetTemplate.Fields.Guid, False)), Guid)
-            DataVALUE = CStr(row(schSetTemplate.Fn(Schema.SetTemplate.Fields.Name, False)))
-            codeName = CStr(row(schSetTemplate.Fn(Schema.SetTemplate.Fields.codeName, False)))
+            DataVALUE = CStr(row(schSetTemplate.Fn(Schema.SetTemplate.Fields.Template_Name, False)))
+            codeName = CStr(row(schSetTemplate.Fn(Schema.SetTemplate.Fields.Set_Name_In_Switch, False)))
 
             nDRow = dtTempDropDown.NewRow()
             nDRow("ValueKEY") = STGuid

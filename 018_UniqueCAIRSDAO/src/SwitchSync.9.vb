@@ -65,7 +65,7 @@ Partial Public Class SwitchSync
 
             ' The WHERE keyword is left open here, and the condition added by AddSQLExpression
             ' on the next line completes it.
-            .AddRawSQLText("SELECT " & CAIRS.Common.Schema.SetTemplate.Fields.SetType.ToString & " FROM SetTemplate WHERE ")
+            .AddRawSQLText("SELECT " & CAIRS.Common.Schema.SetTemplate.Fields.SetTypeGUID.ToString & " FROM SetTemplate WHERE ")
             .AddSQLExpression(CAIRS.Common.Schema.SetTemplate.Fields.GUID.ToString, "=", setTemplateGUID, DbType.Guid)
             ' Using disposes the command once the scalar is read, including when the function
             ' returns from inside the Select Case.

@@ -193,7 +193,7 @@ Partial Public Class SwitchSync
                     Dim setTemplateName As String = ""
                     If dtSetTemplate.Rows.Count > 0 Then
                         Dim rSetTemplate As DataRow = dtSetTemplate.Rows(0)
-                        setTemplateName = CType(rSetTemplate(newSetTemplate.Fn(Schema.SetTemplate.Fields.Name)), String)
+                        setTemplateName = CType(rSetTemplate(newSetTemplate.Fn(Schema.SetTemplate.Fields.Template_Name)), String)
                     End If
 
                     Dim dtSite As DataTable = GetSite_GUID(siteGUID)

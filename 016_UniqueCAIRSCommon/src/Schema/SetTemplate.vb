@@ -205,9 +205,6 @@ Partial Public Class SetTemplate
         Description
         SetTemplateId
         Name
-        codeName
-        SetType_GUID
-        SetNameInSwitch
         TemplateGUID
         SetTemplateGUID
         FieldID
