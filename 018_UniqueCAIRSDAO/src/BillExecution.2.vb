@@ -344,7 +344,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, True))
+		cmdBuilder.AddRawSQLText(schSetMain.Fn(Schema.SetMain.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.SiteGUID, True))
 		cmdBuilder.AddCommaToSQLText()
@@ -355,8 +355,8 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		cmdBuilder.AddRawSQLText(" FROM ")
 		' The inner joins limit this to sets that already have a billed record and a row in
 		' PrimaryNumberOnSet. Sets without a billed record are left to the add path.
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False), schPrimaryView.ViewName, schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.GUID), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSetMain.TableName, schSetMain.Fn(Schema.SetMain.Fields.GUID, False), schPrimaryView.ViewName, schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.GUID), False, Nothing, False))
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schAssoc.TableName, schAssoc.Fn(Schema.BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGUID, False), schBilled.TableName, schBilled.Fn(Schema.BilledAssignment.Fields.GUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
@@ -373,7 +373,7 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		cmd.CommandTimeout = DisplayBuilder.CommandTimeout
 		Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schPrimaryView.ViewName, False, False)
 		' The first ordinal passed here is the view's site column, not a name column.
-		UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.SiteGUID)).Ordinal, dtMissing.Columns.Item(schSetMain.Fn(Schema.SetMain.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schSetMain.Fn(Schema.SetMain.Fields.SiteGUID, False)).Ordinal, -1)
+		UpdateSiteInBilledHistoryRecords__UpdateRecord(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schPrimaryView.Fn(View.PrimaryNumberOnSet.Fields.SiteGUID)).Ordinal, dtMissing.Columns.Item(schSetMain.Fn(Schema.SetMain.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schSetMain.Fn(Schema.SetMain.Fields.SiteGUID, False)).Ordinal, -1)
 	End Sub
 
 	Private Sub UpdateSiteInBilledHistoryRecords_UpdateAccounts(ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)

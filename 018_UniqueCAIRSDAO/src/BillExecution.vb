@@ -285,7 +285,7 @@ Partial Friend Class BillExecution
         sqlBuilder.AddCommaToSQLText()
         sqlBuilder.AddRawSQLText(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number, True))
         sqlBuilder.AddCommaToSQLText()
-        sqlBuilder.AddRawSQLText(setSchema.Fn(Schema.SetMain.Fields.Set_Type, True))
+        sqlBuilder.AddRawSQLText(setSchema.Fn(Schema.SetMain.Fields.SiteGUID, True))
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), basAssocSchema.TableName, basAssocSchema.RecordGuidFieldName, True, Nothing))
         sqlBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(setSchema.TableName, setSchema.Fn(Schema.SetMain.Fields.GUID), pnSchema.ViewName, pnSchema.Fn(View.PrimaryNumberOnSet.Fields.GUID), False, Nothing, False))
@@ -297,7 +297,7 @@ Partial Friend Class BillExecution
             ' Columns are looked up by the Fn(..., False) form, while the SELECT uses the Fn(...,
             ' True) form. Both must name the same columns, or the Columns lookup returns Nothing
             ' and .Ordinal throws.
-            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, basAssocSchema, genDT.Columns(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number)).Ordinal, genDT.Columns(setSchema.Fn(Schema.SetMain.Fields.GUID, False)).Ordinal, genDT.Columns(setSchema.Fn(Schema.SetMain.Fields.Set_Type, False)).Ordinal, -1)
+            AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, genDT, basAssocSchema, genDT.Columns(pnSchema.Fn(View.PrimaryNumberOnSet.Fields.Directory_Number)).Ordinal, genDT.Columns(setSchema.Fn(Schema.SetMain.Fields.GUID, False)).Ordinal, genDT.Columns(setSchema.Fn(Schema.SetMain.Fields.SiteGUID, False)).Ordinal, -1)
         End Using
 
     End Sub

@@ -748,7 +748,7 @@ Public Class BilledAssignmentAccount
         booCmd.AddRawSQLText("SELECT ")
         booCmd.AddRawSQLText(accountSchema.Fn(BilledAssignmentSetMainAssoc.Fields.BilledAssignmentGuid, False))
         booCmd.AddRawSQLText(" FROM ")
-        booCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(accountSchema.TableName, accountSchema.Fn(BilledAssignmentSetMainAssoc.Fields.SetMainGuid, False), setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.SetMainGUID, False), True, Nothing, False))
+        booCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(accountSchema.TableName, accountSchema.Fn(BilledAssignmentSetMainAssoc.Fields.SetMainGuid, False), setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.GUID, False), True, Nothing, False))
         booCmd.AddRawSQLText(" WHERE ")
         booCmd.AddSQLExpression(accountSchema.Fn(BilledAssignmentSetMainAssoc.Fields.SetMainGuid, False), "=", setMainGuid, DbType.Guid)
 

@@ -284,7 +284,7 @@ Public Class ConfiguredSetDataSync
         cmdBldr.AddRawSQLText(")")
         cmdBldr.AddOrClause()
         'PBX port section (PORTID)
-        cmdBldr.AddRawSQLText(String.Format("{0}{1} {2} ", setDetail.main.Fn(Schema.SetMain.Fields.Port_GUID, False), fieldAppend, "="))
+        cmdBldr.AddRawSQLText(String.Format("{0}{1} {2} ", setDetail.main.Fn(Schema.SetMain.Fields.PortGUID, False), fieldAppend, "="))
         cmdBldr.AddRawSQLText(String.Format("(SELECT TOP 1 {0} FROM {1} WHERE ", "GUID", ports.TableName))
         cmdBldr.AddSQLExpression(ports.Fn(Schema.PortDetail.Fields.Port_Designation_Type, True), "=", searchText, DbType.String)
         cmdBldr.AddRawSQLText(")")

@@ -2024,7 +2024,7 @@ Public Class DropDowns
            sqlBuilder.AddRawSQLText(" LEFT JOIN ")
            sqlBuilder.AddRawSQLText(Unique.CAIRS.Common.Schema.PortDetail.TblName)
            sqlBuilder.AddRawSQLText(" ON ")
-           sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.SetMain).Fn(Unique.CAIRS.Common.Schema.SetMain.Fields.PortDetailGUID, True))
+           sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.SetMain).Fn(Unique.CAIRS.Common.Schema.SetMain.Fields.PortGUID, True))
            sqlBuilder.AddRawSQLText("=")
            sqlBuilder.AddRawSQLText((New Unique.CAIRS.Common.Schema.PortDetail).Fn(Unique.CAIRS.Common.Schema.PortDetail.Fields.GUID, True))
            sqlBuilder.AddRawSQLText(" ORDER BY ")

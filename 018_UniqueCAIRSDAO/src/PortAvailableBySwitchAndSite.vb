@@ -171,7 +171,7 @@ Public Class PortAvailableBySwitchAndSite
                     Dim set_Main As New Common.Schema.SetMain
 
                     Dim dBuilder As New DAOHelper.DAOCommandBuilder(daoHelper)
-                    ' Finds the long label of the set whose Strand_Taken_Up points at the assigned
+                    ' Finds the long label of the set whose PortGUID points at the assigned
                     ' port, to name it in the message.
                     dBuilder.AddRawSQLText(String.Format("select {0} from {1} join {2} on {3} = {4} where ",
                                                          portAvailableBySwitchAndSite_Unrsrv_PortDetail.Fn(ViewSchema.PrimaryNumberOnSet.Fields.LongLabel, True),
@@ -181,7 +181,7 @@ Public Class PortAvailableBySwitchAndSite
                                                          set_Main.Fn(Common.Schema.SetMain.Fields.GUID, True)))
                     ' Only the first assigned row is used. If the label matches several rows, the
                     ' rest are ignored.
-                    dBuilder.AddSQLExpression(set_Main.Fn(Common.Schema.SetMain.Fields.Strand_Taken_Up, False), "=", assignDS.Tables(0).Rows(0).Item("GUID"), DbType.Guid)
+                    dBuilder.AddSQLExpression(set_Main.Fn(Common.Schema.SetMain.Fields.PortGUID, False), "=", assignDS.Tables(0).Rows(0).Item("GUID"), DbType.Guid)
 
                     Using dbCmd As DbCommand = dBuilder.BuildDbCommand(True)
 

@@ -399,8 +399,8 @@ Public Class PortDetail
         ' Free and Used both require Bad = 0, so a port marked bad is counted only in Bad. A
         ' row whose Bad is NULL fails "= 0" and is dropped by NULLIF's COUNT, so it adds to
         ' Total Ports but to none of Used, Free or Bad.
-        Dim free As String = String.Concat("SUM(CASE WHEN ", schSM.Fn(SchemaLibrary.SetMain.Fields.EigrpConnected, True), " IS NULL AND ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Bad, False), " = 0 THEN 1 ELSE 0 END)")
-        Dim used As String = String.Concat("SUM(CASE WHEN ", schSM.Fn(SchemaLibrary.SetMain.Fields.EigrpConnected, True), " IS NOT NULL AND ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Bad, False), " = 0 THEN 1 ELSE 0 END)")
+        Dim free As String = String.Concat("SUM(CASE WHEN ", schSM.Fn(SchemaLibrary.SetMain.Fields.PortGUID, True), " IS NULL AND ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Bad, False), " = 0 THEN 1 ELSE 0 END)")
+        Dim used As String = String.Concat("SUM(CASE WHEN ", schSM.Fn(SchemaLibrary.SetMain.Fields.PortGUID, True), " IS NOT NULL AND ", schPD.Fn(SchemaLibrary.PortDetail.Fields.Bad, False), " = 0 THEN 1 ELSE 0 END)")
 
         Dim total As String = "COUNT(*)"
         daoCB.AddRawSQLText(String.Concat(total, " AS [Total Ports], "))
@@ -416,9 +416,9 @@ Public Class PortDetail
         daoCB.AddRawSQLText(String.Concat("FROM ", schPD.TableName, " INNER JOIN ", schPG.TableName, " ON "))
         daoCB.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.PortGroupGuid, True), " = ", schPG.Fn(SchemaLibrary.PortGroup.Fields.GUID, True), " "))
         ' The outer join keeps ports that no SetMain row points at. For those rows
-        ' EigrpConnected is NULL, which is what marks a port as free above.
+        ' PortGUID is NULL, which is what marks a port as free above.
         daoCB.AddRawSQLText(String.Concat("LEFT OUTER JOIN ", schSM.TableName, " ON "))
-        daoCB.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.GUID, True), " = ", schSM.Fn(SchemaLibrary.SetMain.Fields.EigrpConnected, True), " WHERE "))
+        daoCB.AddRawSQLText(String.Concat(schPD.Fn(SchemaLibrary.PortDetail.Fields.GUID, True), " = ", schSM.Fn(SchemaLibrary.SetMain.Fields.PortGUID, True), " WHERE "))
         daoCB.AddSQLExpression(schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, True), "=", schPG.Fn(SchemaLibrary.PortGroup.Fields.SwitchGUID, False), switchGUID, DbType.Guid, True)
         ' The CASE label depends only on CardType, so it can sit in the select list without
         ' its own GROUP BY entry. Each result row is one card type on the switch.

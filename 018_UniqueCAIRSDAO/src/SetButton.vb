@@ -203,7 +203,7 @@ Public Class SetButton
             .AddCommaToSQLText()
             .AddRawSQLText(setMainSchema.Fn(Schema.SetMain.Fields.FeatureKeyMapGUID, False))
             .AddCommaToSQLText()
-            .AddRawSQLText(setMainSchema.Fn(Schema.SetMain.Fields.setL1GUID, False))
+            .AddRawSQLText(setMainSchema.Fn(Schema.SetMain.Fields.GUID, True))
             .AddRawSQLText(" FROM ")
             If asOfDate.HasValue Then
                 ' This links each set to the activity log entries whose related GUID equals

@@ -316,7 +316,7 @@ Public Class SetMain
         Dim dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim build As DAOHelper.DAOCommandBuilder
         build = New DAOHelper.DAOCommandBuilder(dbHelper)
-        build.AddRawSQLText("SELECT " & Schema.SetMain.Fields.PrimaryNumberButtonNumber.ToString & " FROM SetMain WHERE ")
+        build.AddRawSQLText("SELECT " & Schema.SetMain.Fields.Primary_Number_Button.ToString & " FROM SetMain WHERE ")
         build.AddSQLExpression(Schema.SetMain.Fields.GUID.ToString, "=", setGuid, DbType.Guid)
         Dim value As Object = dbHelper.DB.ExecuteScalar(build.BuildDbCommand(True))
         If value Is DBNull.Value OrElse value Is Nothing Then
@@ -362,7 +362,7 @@ Public Class SetMain
     End Function
 
     ''' <summary>
-    ''' HybridStatus is always written. ExtensionType is written only for the one switch type
+    ''' Hybrid_Digital is always written. ExtensionType is written only for the one switch type
     ''' tested: EKTS when hybrid, MS otherwise. Other switch types keep their extension type.
     ''' </summary>
     Friend Sub UpdateHybridStatus(ByVal setMainGuid As Guid, ByVal switchGuid As Guid, ByVal setToHybrid As Boolean, Optional ByVal connection As DbConnection = Nothing, Optional ByVal transaction As DbTransaction = Nothing)
@@ -381,8 +381,8 @@ Public Class SetMain
         Dim dbHelper As New DAOHelper(Nothing, transaction, connection)
         Dim builder = New DAOHelper.DAOCommandBuilder(dbHelper)
 
-        builder.AddRawSQLText("UPDATE " + setMainSchema.TableName + " SET " + setMainSchema.Fn(Schema.SetMain.Fields.HybridStatus, False) & "=")
-        builder.AddSQLParameter(setMainSchema.Fn(Schema.SetMain.Fields.HybridStatus, False), setToHybrid, DbType.Boolean)
+        builder.AddRawSQLText("UPDATE " + setMainSchema.TableName + " SET " + setMainSchema.Fn(Schema.SetMain.Fields.Hybrid_Digital, False) & "=")
+        builder.AddSQLParameter(setMainSchema.Fn(Schema.SetMain.Fields.Hybrid_Digital, False), setToHybrid, DbType.Boolean)
 
         If switchTypeValue = DTO.Table.Switch.SwitchType.Avaya Then
             builder.AddRawSQLText(", " + setMainSchema.Fn(Schema.SetMain.Fields.ExtensionType, False) & "=")
@@ -589,16 +589,16 @@ Public Class SetMain
         Dim dbHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim build As DAOHelper.DAOCommandBuilder
         build = New DAOHelper.DAOCommandBuilder(dbHelper)
-        build.AddRawSQLText("SELECT " + setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.ButtonNumber))
+        build.AddRawSQLText("SELECT " + setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.Virtual_Button_Number))
         build.AddRawSQLText(" FROM SetTypeVirtualButtonList")
         build.AddRawSQLText(" WHERE ")
-        build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.SetTypeGUID), "=", setTypeGuid, DbType.Guid)
+        build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.GUID), "=", setTypeGuid, DbType.Guid)
         build.AddRawSQLText(" AND (")
         build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.SwitchType), "=", switchTypeValue, DbType.Byte)
         build.AddRawSQLText(") AND (")
-        build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.ButtonNumber), "=", buttonNumber, DbType.Int16)
+        build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.Virtual_Button_Number), "=", buttonNumber, DbType.Int16)
         build.AddRawSQLText(") AND (")
-        build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.ButtonType), "=", buttonType, DbType.Byte)
+        build.AddSQLExpression(setTypeVirtual.Fn(Schema.View.SetTypeVirtualButtonList.Fields.Button_Type), "=", buttonType, DbType.Byte)
         build.AddRawSQLText(" )")
 
         Dim cmd As DbCommand = build.BuildDbCommand(True)

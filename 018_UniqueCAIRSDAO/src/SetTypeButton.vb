@@ -91,8 +91,8 @@ Public Class SetTypeButton
                 v_setMainGUID = GuidHelper.ObjectToGuid(v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.GUID, False)))
                 v_switchGUID = GuidHelper.ObjectToGuid(v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.SwitchGUID, False)))
                 v_setTypeGUID = GuidHelper.ObjectToGuid(v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.SetTypeGUID, False)))
-                If Not IsDBNull(v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.PrimaryButtonNumber, False))) Then
-                    v_primaryButtonNumber = v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.PrimaryButtonNumber, False))
+                If Not IsDBNull(v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.Primary_Number_Button, False))) Then
+                    v_primaryButtonNumber = v_rowSetMain.Item(v_schSetMain.Fn(Schema.SetMain.Fields.Primary_Number_Button, False))
                 End If
 
                 ' A set with no set type has nothing to compare its buttons with.
@@ -670,16 +670,16 @@ Public Class SetTypeButton
                 ' Parameters are numbered 0 to 3 in the order they are added here. Only the
                 ' first three have properties, so the ButtonType filter stays at
                 ' ButtonType.Standard.
-                v_builder.AddRawSQLText("SELECT " & m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.VirtualButtonNumber))
+                v_builder.AddRawSQLText("SELECT " & m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.Virtual_Button_Number))
                 v_builder.AddRawSQLText(" FROM " & "SetTypeVirtualButtonList")
                 v_builder.AddRawSQLText(" WHERE ")
-                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.SetTypeGUID), "=", Guid.Empty, DbType.Guid)
+                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.GUID), "=", Guid.Empty, DbType.Guid)
                 v_builder.AddRawSQLText(" AND (")
                 v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.SwitchType), "=", SwitchType.Unknown, DbType.Byte)
                 v_builder.AddRawSQLText(") AND (")
-                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.VirtualButtonNumber), "=", 0, DbType.Int16)
+                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.Virtual_Button_Number), "=", 0, DbType.Int16)
                 v_builder.AddRawSQLText(") AND (")
-                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.ButtonType), "=", ButtonType.Standard, DbType.Byte)
+                v_builder.AddSQLExpression(m_schSetTypeVirtualButtonList.Fn(View.SetTypeVirtualButtonList.Fields.Button_Type), "=", ButtonType.Standard, DbType.Byte)
                 v_builder.AddRawSQLText(" )")
                 m_dbCmd = v_builder.BuildDbCommand(True)
             End Sub
@@ -764,7 +764,7 @@ Public Class SetTypeButton
                 v_builder.AddRawSQLText("SELECT " & m_SetMain.Fn(Schema.SetMain.Fields.GUID, True))
                 v_builder.AddRawSQLText("," & m_SetMain.Fn(Schema.SetMain.Fields.SwitchGUID, True))
                 v_builder.AddRawSQLText("," & m_SetMain.Fn(Schema.SetMain.Fields.SetTypeGUID, True))
-                v_builder.AddRawSQLText("," & m_SetMain.Fn(Schema.SetMain.Fields.PrimaryButtonNumber, True))
+                v_builder.AddRawSQLText("," & m_SetMain.Fn(Schema.SetMain.Fields.Primary_Number_Button, True))
                 v_builder.AddRawSQLText(" FROM SetMain")
                 m_dbCmd = v_builder.BuildDbCommand(True)
             End Sub
@@ -972,10 +972,10 @@ Public Class SetTypeButton
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim v_builder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(m_daoHelper)
                 v_builder.AddRawSQLText("UPDATE SetMain SET ")
-                v_builder.AddRawSQLText(Schema.SetMain.Fields.PrimaryButtonNumber.ToString() & "=")
+                v_builder.AddRawSQLText(Schema.SetMain.Fields.Primary_Number_Button.ToString() & "=")
                 ' This parameter is Int32, unlike the Byte button number. The caller passes a
                 ' Byte value, which widens.
-                v_builder.AddSQLParameter(Schema.SetMain.Fields.PrimaryButtonNumber.ToString, 0, DbType.Int32)
+                v_builder.AddSQLParameter(Schema.SetMain.Fields.Primary_Number_Button.ToString, 0, DbType.Int32)
                 v_builder.AddRawSQLText(" WHERE ")
                 v_builder.AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                 m_dbCmd = v_builder.BuildDbCommand(True)

@@ -424,7 +424,7 @@ Partial Public Class SwitchSync
         If byteErrorInLink = 1 Then
 
         Else
-          guidSetMain = dtSetMain.Rows(0).Item(setm.Fn(Schema.SetMain.Fields.SetMainGUID))
+          guidSetMain = dtSetMain.Rows(0).Item(setm.Fn(Schema.SetMain.Fields.GUID))
           Dim btn As New Schema.SetButton
           Dim dtSetButton As DataTable = GetSetButton_SetGUID(guidSetMain)
           For Each drSetButton As DataRow In dtSetButton.Rows

@@ -459,8 +459,8 @@ Partial Public Class SwitchSync
         '  WHERE
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
-        '  AND (SetMainGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(setMainTable.Fn(Common.Schema.SetMain.Fields.SetMainGUID), "=", setMainGUID, DbType.Guid)
+        '  AND (GUID = @Guid)
+        sqlCmdBuilder.AddSQLExpression(setMainTable.Fn(Common.Schema.SetMain.Fields.GUID), "=", setMainGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 

@@ -82,9 +82,9 @@ Partial Public Class SwitchSync
         Dim dao As New DAOHelper.DAOCommandBuilder(daoHelper)
 
         dao.AddRawSQLText("UPDATE SetMain SET ")
-        dao.AddRawSQLText("" & Common.Schema.SetMain.Fields.SwitchSetTypeGUID.ToString & "=")
-        dao.AddSQLParameter(Common.Schema.SetMain.Fields.SwitchSetTypeGUID.ToString, setTypeGUID, DbType.Guid)
-        dao.AddRawSQLText(" WHERE " & Common.Schema.SetMain.Fields.SwitchSetTypeGUID.ToString & " IS NULL AND ")
+        dao.AddRawSQLText("" & Common.Schema.SetMain.Fields.SetTypeGUID.ToString & "=")
+        dao.AddSQLParameter(Common.Schema.SetMain.Fields.SetTypeGUID.ToString, setTypeGUID, DbType.Guid)
+        dao.AddRawSQLText(" WHERE " & Common.Schema.SetMain.Fields.SetTypeGUID.ToString & " IS NULL AND ")
         dao.AddSQLExpression(Common.Schema.SetMain.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid)
 
         Dim dbcmd As System.Data.Common.DbCommand = dao.BuildDbCommand

@@ -1241,26 +1241,16 @@ Partial Public Class SetMain
         hii
         SubType
         SetMainGUID
-        setL1GUID
         C2KPrimaryKey
         SetGUID
-        PortDetail_GUID
         NewPrimaryNumber
         IsDataRetrived
-        PrimaryButtonNumber
-        Strand_Taken_Up
         FeatureKeyMap
         BuildingEmergencyResponseLocationGuid
         SetMainSwitchGUID
         SetMainLastDownloadDate
         CABLING_ID
-        Port_GUID
         PrimaryNumberButton
-        Set_Type
-        SwitchSetTypeGUID
-        EigrpConnected
-        PrimaryNumberButtonNumber
-        HybridStatus
         ExtensionType
         FeatureKeyMap_Guid
         DeviceGuid
@@ -1270,16 +1260,9 @@ Partial Public Class SetMain
         SetMainFk
         appt_fk
         AssignmentPointGuid
-        PortDetailGUID
         DeviceTypeGUID
-        PrimaryKey
         SetButton_CAIRS
         Comment
-        Organization_GUID
-        Port_Detail_GUID
-        Set_Type_GUID
-        Site_GUID
-        Switch_GUID
         FlexiblySequencedWOPR
         LineGroupGUID
         PagingGroupGUID

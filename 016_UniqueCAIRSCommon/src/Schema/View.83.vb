@@ -132,10 +132,6 @@ Namespace Schema
                 SwitchType
                 Button_Type
                 Virtual_Button_Number
-                VirtualButtonNumber
-                SetTypeGUID
-                ButtonType
-                ButtonNumber
             End Enum
         End Class
 

@@ -1410,11 +1410,11 @@ Namespace CustomReport.Instance.WorkOrder
                     sourceData.HasData = False
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Organization
-                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Organization_GUID)
+                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.OrganizationGUID)
                     relationship.Organization(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Port
-                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Port_Detail_GUID)
+                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.PortGUID)
                     sourceData.RelatedLookupTableName = "PortDetail"
                     sourceData.RelatedDisplayField = Common.Schema.PortDetail.Fields.Port_Name.ToString
 
@@ -1423,16 +1423,16 @@ Namespace CustomReport.Instance.WorkOrder
                     sourceData.CustomLoadFunction = AddressOf LoadPrimaryNumber
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Set_Type
-                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Set_Type_GUID)
+                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.SetTypeGUID)
                     sourceData.RelatedLookupTableName = "SetType"
                     sourceData.RelatedDisplayField = Common.Schema.SetType.Fields.Set_Type_Name.ToString
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.Site
-                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Site_GUID)
+                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.SiteGUID)
                     relationship.Site(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialSetManagementComponentFields.[Switch]
-                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.Switch_GUID)
+                    sourceData.FieldName = Sch.SetMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID)
                     sourceData.RelatedLookupTableName = Common.Schema.Switch.TblName
                     sourceData.RelatedDisplayField = Common.Schema.Switch.Fields.Switch_Name.ToString
 
