@@ -1128,14 +1128,14 @@ Public Class BillingAccount
 
         'Get Account GUID
         Dim BillingAccountGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
-        Dim searchItem As New Utilities.Search.Item(setMngListView.Fn(Schema.View.SetManagementList.Fields.BillingAccount_GUID, False), "=", BillingAccountGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
+        Dim searchItem As New Utilities.Search.Item(setMngListView.Fn(Schema.View.SetManagementList.Fields.AccountGUID, False), "=", BillingAccountGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None)
 
         'Get Phone Number
-        Dim strColumns As String = setMngListView.Fn(View.SetManagementList.Fields.PhoneNumber, False)
+        Dim strColumns As String = setMngListView.Fn(View.SetManagementList.Fields.Number, False)
         'Get Building
         Dim strColumns2 As String = setMngListView.Fn(View.SetManagementList.Fields.Building, False)
         'Get Room
-        Dim strColumns3 As String = setMngListView.Fn(View.SetManagementList.Fields.Location, False).ToString
+        Dim strColumns3 As String = setMngListView.Fn(View.SetManagementList.Fields.Room, False).ToString
 
         Dim finalColumnNames As String = strColumns & "," & strColumns2 & "," & strColumns3
 

@@ -92,30 +92,30 @@ Public Class DirectoryLineProperties
         Dim listOfItems As String
 
         DBCB.AddRawSQLText("SELECT ")
-        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.SetAccountGUID, False) & ",")
+        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.GUID, False) & ",")
         DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.DirLinePropGUID, False) & ",")
-        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.LineEquip, False) & ",")
-        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.DirectoryNumber, False) & ",")
-        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.BtnPos, False) & ",")
-        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.SetType, False) & ",")
+        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.Port_Number, False) & ",")
+        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.Number, False) & ",")
+        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.Button_Number, False) & ",")
+        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.Set_Device, False) & ",")
         DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.SwitchGUID, False) & ",")
-        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.SwitchName, False) & ",")
+        DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.Switch, False) & ",")
         DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.SwitchType, False))
         DBCB.AddRawSQLText(" FROM ")
         DBCB.AddRawSQLText(tmpSwitchReelRet.ViewName)
         DBCB.AddRawSQLText(" WHERE ")
 
         ' Set GUIDs take precedence: when both lists are given, the account list is ignored. The
-        ' two lists filter different columns: SetAccountGUID versus AccountNumberGuid. If both are
+        ' two lists filter different columns: GUID versus AccountGUID. If both are
         ' Nothing, an exception is thrown before any query runs.
         If listOfSetMainGuid IsNot Nothing Then
             listOfItems = Do_ChangeClassOfService_GetSetMngtList_CreateCVSFromList(listOfSetMainGuid)
             ' GUIDs are written into the SQL text as quoted literals, not as parameters.
             ' Guid.ToString gives only hex digits and hyphens.
-            DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.SetAccountGUID, False) & " IN (" & listOfItems & ")")
+            DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.GUID, False) & " IN (" & listOfItems & ")")
         ElseIf listOfAccountNumbers IsNot Nothing Then
             listOfItems = Do_ChangeClassOfService_GetSetMngtList_CreateCVSFromList(listOfAccountNumbers)
-            DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.AccountNumberGuid, False) & " IN (" & listOfItems & ")")
+            DBCB.AddRawSQLText(tmpSwitchReelRet.Fn(Schema.View.SetManagementList.Fields.AccountGUID, False) & " IN (" & listOfItems & ")")
         Else
             Throw New Utilities.UniqueException("A list of account number guid's or a list of set main guid's are required to perform this action: DirectoryLineProperties.ChangeClassOfService")
         End If
@@ -161,7 +161,7 @@ Public Class DirectoryLineProperties
         Dim dn As String
 
         For Each drRow As DataRow In dtSetMngt.Tables(0).Rows
-            dn = drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.DirectoryNumber, False)).ToString
+            dn = drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.Number, False)).ToString
 
             Select Case CInt(drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.SwitchType, False)))
 
@@ -169,7 +169,7 @@ Public Class DirectoryLineProperties
                     ' On CS1000_M1 switches only rows with BtnPos 0 are changed. Other button
                     ' positions are skipped and nothing is logged for them. SL100 and CS2100 rows
                     ' are processed at every button position.
-                    If CInt(drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.BtnPos, False)).ToString) = 0 Then
+                    If CInt(drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.Button_Number, False)).ToString) = 0 Then
                         'Run script to Change Class of Service
                         ChangeCOSInSwitch(drRow, DTO.Table.Switch.SwitchType.CS1000_M1, newClassOfServiceNameGuid)
                     End If
@@ -185,7 +185,7 @@ Public Class DirectoryLineProperties
                 ' Unsupported switch types are logged per row, and processing continues with the
                 ' next row instead of throwing.
                 Case Else
-                    LogError("COS change for " & dn & " failed", "Attempted to change Class Of Service on " & dn & " in the " & drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.SwitchName, False)).ToString & " switch this action is currently only support on CS1000_M1, SL100, and CS2100 switches.")
+                    LogError("COS change for " & dn & " failed", "Attempted to change Class Of Service on " & dn & " in the " & drRow.Item(switchReelSchema.Fn(Schema.View.SetManagementList.Fields.Switch, False)).ToString & " switch this action is currently only support on CS1000_M1, SL100, and CS2100 switches.")
             End Select
 
         Next
@@ -198,7 +198,7 @@ Public Class DirectoryLineProperties
     ''' </summary>
     Private Function ChangeCOSInSwitch(ByVal setMngtRecord As DataRow, ByVal switchType As DTO.Table.Switch.SwitchType, ByVal newClassOfServiceNameGuid As Guid) As String
         Dim scriptName As String = ""
-        Dim dn As String = setMngtRecord(Schema.View.SetManagementList.Fields.DirectoryNumber.ToString).ToString
+        Dim dn As String = setMngtRecord(Schema.View.SetManagementList.Fields.Number.ToString).ToString
         Dim ds As DataSet
         Dim classOfServiceNameValue As String
 
@@ -258,14 +258,14 @@ Public Class DirectoryLineProperties
                 setMngtRecord(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString) = newClassOfServiceGuid
 
             Else
-                LogError("COS change for " & dn & " failed", "Attempted change Class Of Service on " & dn & " failed.  The Class of Service Name is not correctly setup on the " & setMngtRecord(Schema.View.SetManagementList.Fields.SwitchName.ToString).ToString & " switch. Go into the switch and setup the Class of Services.")
+                LogError("COS change for " & dn & " failed", "Attempted change Class Of Service on " & dn & " failed.  The Class of Service Name is not correctly setup on the " & setMngtRecord(Schema.View.SetManagementList.Fields.Switch.ToString).ToString & " switch. Go into the switch and setup the Class of Services.")
                 Return ""
             End If
 
             ' A mapping row can exist with a blank ClassOfService value. That case is reported
             ' separately from a missing mapping.
             If classOfServiceNameValue = "" Then
-                LogError("COS change for " & dn & " failed", "Attempted change Class Of Service on " & dn & " failed.  The Class of Service Name is not correctly mapped to the class of service for the " & setMngtRecord(Schema.View.SetManagementList.Fields.SwitchName.ToString).ToString & " switch. Go into the switch and select the correct Class of Service Name.")
+                LogError("COS change for " & dn & " failed", "Attempted change Class Of Service on " & dn & " failed.  The Class of Service Name is not correctly mapped to the class of service for the " & setMngtRecord(Schema.View.SetManagementList.Fields.Switch.ToString).ToString & " switch. Go into the switch and select the correct Class of Service Name.")
                 Return ""
             End If
 
@@ -346,7 +346,7 @@ Public Class DirectoryLineProperties
         'Name
         row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "LEN"
         'Value
-        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.LineEquip.ToString).ToString
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.Port_Number.ToString).ToString
         scriptParamters.Rows.Add(row)
 
         row = scriptParamters.NewRow
@@ -368,7 +368,7 @@ Public Class DirectoryLineProperties
         'Name
         row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "SetType"
         'Value
-        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.SetType.ToString).ToString
+        row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.Set_Device.ToString).ToString
         scriptParamters.Rows.Add(row)
 
         ' Only SL100 and CS2100 receive the button position, which matches the switch types that
@@ -382,7 +382,7 @@ Public Class DirectoryLineProperties
             'Name
             row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Name.ToString) = "BtnPos"
             'Value
-            row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.BtnPos.ToString).ToString
+            row(Common.Schema.SwitchRequestParameter.Fields.Parameter_Value.ToString) = setMngtRecord(Schema.View.SetManagementList.Fields.Button_Number.ToString).ToString
             scriptParamters.Rows.Add(row)
         End If
 

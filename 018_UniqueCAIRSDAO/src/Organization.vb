@@ -1214,15 +1214,15 @@ Public Class Organization
             daoCmdNumbersBuilder.AddCommaToSQLText()
             daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.Number))
             daoCmdNumbersBuilder.AddCommaToSQLText()
-            daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.RestrictionName))
+            daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.Class_Of_Restriction_Name))
             daoCmdNumbersBuilder.AddCommaToSQLText()
             daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.CostCode))
             daoCmdNumbersBuilder.AddCommaToSQLText()
-            daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.MapOrganization))
+            daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.Organization))
             daoCmdNumbersBuilder.AddCommaToSQLText()
             daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.LocationName))
             daoCmdNumbersBuilder.AddCommaToSQLText()
-            daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.DirectoryPublish))
+            daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.Publishing))
 
             daoCmdNumbersBuilder.AddRawSQLText(" FROM ")
             daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.ViewName)
@@ -1230,9 +1230,9 @@ Public Class Organization
             ' Guid.NewGuid is only a placeholder that turns this expression into parameter 0,
             ' which ProcessTable overwrites with each organization's GUID before running the
             ' query. Parameter 1 keeps CallOnly listings out of the directory.
-            daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.SetGUID), "=", Guid.NewGuid, DbType.Guid)
+            daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.OrganizationGUID), "=", Guid.NewGuid, DbType.Guid)
             daoCmdNumbersBuilder.AddRawSQLText(" AND ")
-            daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.DirectoryPublish), "<>", Schema.DirectoryLine.Publish_Options.CallOnly, DbType.Byte)
+            daoCmdNumbersBuilder.AddSQLExpression(m_schNumber.Fn(Schema.View.SetManagementList.Fields.Publishing), "<>", Schema.DirectoryLine.Publish_Options.CallOnly, DbType.Byte)
 
             daoCmdNumbersBuilder.AddRawSQLText(" ORDER BY ")
             daoCmdNumbersBuilder.AddRawSQLText(m_schNumber.Fn(Schema.View.SetManagementList.Fields.NumberType))

@@ -218,26 +218,13 @@ Partial Public Class View
             IsOnAuxillary
             SwitchTYpe
             SetNo
-            SetAccountGUID
             DirLinePropGUID
-            LineEquip
-            DirectoryNumber
-            BtnPos
-            SetType
-            SwitchName
-            AccountNumberGuid
-            BillingAccount_GUID
             PhoneNumber
             Building
-            Location
             NumberType
             Number
-            RestrictionName
             CostCode
-            MapOrganization
             LocationName
-            DirectoryPublish
-            SetGUID
             ResaleNumber
             Set_Misc_1
             Set_Misc_2
