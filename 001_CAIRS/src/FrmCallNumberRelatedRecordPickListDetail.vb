@@ -73,7 +73,7 @@ Partial Public Class FrmCallNumberRelatedRecordPickListDetail
         Dim rootGroup As New Group(SearchOperator.AND)
         ' Exact string match on the call number; the Cisco list matches on
         ' SchemaEligibilityPhoneNumber instead.
-        rootGroup.AddItemToSearch(New Item(setListSchema.Fn(SetManagementList.Fields.TelephoneNumber, False), "=", m_lastCallNumber, DbType.String, "", SimpleSqlFunctionType.None))
+        rootGroup.AddItemToSearch(New Item(setListSchema.Fn(SetManagementList.Fields.Number, False), "=", m_lastCallNumber, DbType.String, "", SimpleSqlFunctionType.None))
 
         Dim parameters As New List(Of Unique.Utilities.UniqueModelStateItem)
         ' All four lists pass their search group under this same key.

@@ -131,7 +131,7 @@ Public Class FrmDirectoryOfficialMenu
 
             Dim group As New Search.Group
             group.AddItemToSearch( _
-                New Search.Item(m_schSet.Fn(SetManagementList.Fields.Set_Guid), "=", setMainGuid, DbType.Guid))
+                New Search.Item(m_schSet.Fn(SetManagementList.Fields.GUID), "=", setMainGuid, DbType.Guid))
             stateObj.HashTable(DefaultHashKeys.SearchController_SearchGroup) = group
             If WinController.TransferControl(stateObj, parentForm, True) = False Then
                 Return False
@@ -237,7 +237,7 @@ Public Class FrmDirectoryOfficialMenu
 
         Public ReadOnly Property SetMainGuid() As Guid
             Get
-                Return CType(GetDataForField(m_schSet.Fn(SetManagementList.Fields.Set_Guid)), Guid)
+                Return CType(GetDataForField(m_schSet.Fn(SetManagementList.Fields.GUID)), Guid)
             End Get
         End Property
         ''' <summary>
@@ -274,7 +274,7 @@ Public Class FrmDirectoryOfficialMenu
         ''' </summary>
         Public ReadOnly Property SwitchGuid() As Guid
             Get
-                Dim ret As Object = GetDataForField(m_schSet.Fn(SetManagementList.Fields.Switch_Guid))
+                Dim ret As Object = GetDataForField(m_schSet.Fn(SetManagementList.Fields.SwitchGUID))
                 If ret Is DBNull.Value Then
                     Return Guid.Empty
                 End If

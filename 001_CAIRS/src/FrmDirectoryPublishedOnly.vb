@@ -162,7 +162,7 @@ Public Class FrmDirectoryPublishedOnly
         Public Function LoadDataNeededForShow(setMainGuid As Guid, parentForm As Form) As Boolean
             Dim ms As New ModelState("SetManagement.LIST")
             Dim sg As New Group
-            sg.AddItemToSearch(New Item(m_schSet.Fn(View.SetManagementList.Fields.SetMainId), "=", setMainGuid, DbType.Guid))
+            sg.AddItemToSearch(New Item(m_schSet.Fn(View.SetManagementList.Fields.GUID), "=", setMainGuid, DbType.Guid))
             ms.HashTable(ModelState.Key_SearchController_SearchGroup) = sg
             If Not WinController.TransferControl(ms, parentForm, True) Then Return False
             Dim dtSet As DataTable = CType(ms.HashTable(ModelState.Key_DataSet), DataSet).Tables(0)
@@ -238,8 +238,8 @@ Public Class FrmDirectoryPublishedOnly
         Public Function SwitchType() As Unique.DTO.Table.Switch.SwitchType
             ' A DBNull or empty switch id returns None without making the server call.
             Dim currentSwitchGuid As Guid = Guid.Empty
-            If Not Me.GetDataForField(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SwitchId.ToString) Is DBNull.Value Then
-                currentSwitchGuid = CType(Me.GetDataForField(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SwitchId.ToString), Guid)
+            If Not Me.GetDataForField(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SwitchGUID.ToString) Is DBNull.Value Then
+                currentSwitchGuid = CType(Me.GetDataForField(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SwitchGUID.ToString), Guid)
             End If
             If currentSwitchGuid = Guid.Empty Then Return Unique.DTO.Table.Switch.SwitchType.Unknown
             Dim ms As New ModelState("Switch.LIST.GetMySwitchType")
@@ -250,7 +250,7 @@ Public Class FrmDirectoryPublishedOnly
 
         Public ReadOnly Property SetMainGuid As Guid
             Get
-                Return CType(Me.GetDataForField(m_schSet.Fn(View.SetManagementList.Fields.SetMainId)), Guid)
+                Return CType(Me.GetDataForField(m_schSet.Fn(View.SetManagementList.Fields.GUID)), Guid)
             End Get
         End Property
 
@@ -286,7 +286,7 @@ Public Class FrmDirectoryPublishedOnly
         ''' </summary>
         Public ReadOnly Property SwitchGuid As Guid
             Get
-                Dim x As Object = GetDataForField(m_schSet.Fn(View.SetManagementList.Fields.SwitchId))
+                Dim x As Object = GetDataForField(m_schSet.Fn(View.SetManagementList.Fields.SwitchGUID))
                 If x Is DBNull.Value Then Return System.Guid.Empty
                 Return CType(x, Guid)
             End Get

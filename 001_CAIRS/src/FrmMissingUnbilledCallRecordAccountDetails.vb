@@ -180,7 +180,7 @@ Public Class FrmMissingUnbilledCallRecordAccountDetails
 
         Dim setView As New Schema.View.SetManagementList
         Dim setged As New Group(SearchOperator.And)
-        setged.AddItemToSearch(New Item(setView.Fn(Schema.View.SetManagementList.Fields.SetNumber, False), _
+        setged.AddItemToSearch(New Item(setView.Fn(Schema.View.SetManagementList.Fields.Number, False), _
                                                 "=", _
                                                 m_Extension, _
                                                 DbType.String, _

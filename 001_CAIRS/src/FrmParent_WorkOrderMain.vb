@@ -1528,7 +1528,7 @@ Public Class FrmParent_WorkOrderMain
             Select Case _type
                 Case woDataComponents.componentType.Set_Device
                     ComponentString = "SetDevices"
-                    ComponentName = DT.Rows(0)(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SetDeviceKey.ToString).ToString
+                    ComponentName = DT.Rows(0)(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.Set_Device.ToString).ToString
                 Case woDataComponents.componentType.Circuit
                     ComponentString = "Circuits"
                     ComponentName = DT.Rows(0)(Circuit.Fields.CircuitNumber.ToString).ToString
@@ -1553,7 +1553,7 @@ Public Class FrmParent_WorkOrderMain
                     ComponentName = DT.Rows(0)(Hardware.Fields.HardwareKey.ToString).ToString
                 Case woDataComponents.componentType.Standard_Set_Device
                     ComponentString = "StandardSetDevice"
-                    ComponentName = DT.Rows(0)(StandardSetDevice.Fields.StandardSetDeviceKey.ToString).ToString
+                    ComponentName = DT.Rows(0)(StandardSetDevice.Fields.Set_Device_Identifier.ToString).ToString
                 Case woDataComponents.componentType.Bulk_Import_Project
                     ComponentString = "BulkImportProject"
                     ComponentName = DT.Rows(0)(BulkImportProject.Fields.Import_Project_Identifier.ToString).ToString

@@ -122,7 +122,7 @@ Public Class FrmRejectedCallChargeAccountDetails
         Me.m_treeSets = New UniqueGridTreeController(Me.grdSets.UltraGrid, New UniqueActionSet(mgr.ListKey, Nothing, Nothing, Nothing, Nothing, Nothing))
 
         Dim vset As New SetManagementList
-        Dim lvpn As String = vset.Fn(SetManagementList.Fields.LocalVariablePhoneNumber, False)
+        Dim lvpn As String = vset.Fn(SetManagementList.Fields.Number, False)
         Dim searchGroup As New Search.Group(Search.SearchOperator.And)
 
         searchGroup.AddItemToSearch(New Search.Item(lvpn, "=", m_params.DirectoryNumber, DbType.String, "", Search.SimpleSqlFunctionType.None))

@@ -569,7 +569,7 @@ Public Class FrmSetManagementList
         Public Function LoadDataNeededForShow(setMainGuid As Guid, parentForm As Form) As Boolean
             Dim lm As New ModelState("SetManagement.LIST")
             Dim grp As New Search.Group(Search.SearchOperator.And)
-            grp.AddItemToSearch(New Search.Item(m_schSet.Fn(Schema.View.SetManagementList.Fields.SetMainGUID, False), "=", setMainGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+            grp.AddItemToSearch(New Search.Item(m_schSet.Fn(Schema.View.SetManagementList.Fields.GUID, False), "=", setMainGuid, DbType.Guid, "", Search.SimpleSqlFunctionType.None))
             lm.HashTable("SearchController_SearchGroup") = grp
             If WinController.TransferControl(lm, parentForm, True) = False Then Return False
             Dim dt As DataTable = CType(lm.HashTable("DataSet"), DataSet).Tables(0)
@@ -709,7 +709,7 @@ Public Class FrmSetManagementList
             If CurrentView = ConfiguredSetListViews.SuspendedNumbers Then
                 Return GuidHelper.ObjectToGuid(TryGetDataForField(Unique.DTO.Table.DirectoryNumberAssigned.AdditionalFields.SetGUID.ToString))
             Else
-                Return GuidHelper.ObjectToGuid(TryGetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.SetMainGUID, False)))
+                Return GuidHelper.ObjectToGuid(TryGetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.GUID, False)))
             End If
         End Function
         ''' <summary>
@@ -718,12 +718,12 @@ Public Class FrmSetManagementList
         ''' </summary>
         Public ReadOnly Property IsMultiLineHuntMember() As Boolean
             Get
-                Return ConvHelper.TryBoolean(GetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.IsAMultilineHuntMember, False)), False)
+                Return ConvHelper.TryBoolean(GetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.IsMultiLineHuntMember, False)), False)
             End Get
         End Property
         Public ReadOnly Property IsMultiLineHuntPrimary() As Boolean
             Get
-                Return ConvHelper.TryBoolean(GetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.IsAMultilineHuntPrimary, False)), False)
+                Return ConvHelper.TryBoolean(GetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.IsMultiLineHuntPrimary, False)), False)
             End Get
         End Property
         Public ReadOnly Property IsSpeedDialGroup() As Boolean
@@ -765,7 +765,7 @@ Public Class FrmSetManagementList
         ''' up by set.
         ''' </summary>
         Public Function TryGetSwitchGuid() As Guid
-            Return GuidHelper.ObjectToGuid(TryGetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.ASW_SwitchGUID, False)))
+            Return GuidHelper.ObjectToGuid(TryGetDataForField(m_schSet.Fn(Schema.View.SetManagementList.Fields.SwitchGUID, False)))
         End Function
 
         ''' <summary>

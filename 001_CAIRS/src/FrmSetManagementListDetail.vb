@@ -23,7 +23,7 @@ Public Class FrmSetManagementListDetail
     End Function
 
     Public Overrides Sub EditRecord(ByVal rowManager As CAIRS.ControlUtilities.GridTreeController.UniqueRowManager)
-        Dim setGuid As Object = rowManager.RelatedDataRow.Item(SetManagementList.Fields.SetMainGUID.ToString)
+        Dim setGuid As Object = rowManager.RelatedDataRow.Item(SetManagementList.Fields.GUID.ToString)
         If setGuid Is Nothing OrElse setGuid.Equals(DBNull.Value) Then Return
 
         Dim setRecordHelper As New FrmSetManagementList.EditRecordHelper
@@ -40,7 +40,7 @@ Public Class FrmSetManagementListDetail
     Private Function GetSearchGroup(ByVal switchGuid As System.Guid) As Unique.Utilities.Search.Group
         Dim result As New Unique.Utilities.Search.Group
         Dim schema As New SetManagementList
-        result.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(SetManagementList.Fields.ASW_SwitchGUID, False), "=", switchGuid, DbType.Guid))
+        result.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(SetManagementList.Fields.SwitchGUID, False), "=", switchGuid, DbType.Guid))
         Return result
     End Function
 

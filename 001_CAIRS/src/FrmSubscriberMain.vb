@@ -544,10 +544,10 @@ Public Class FrmSubscriberMain
             Dim setDeviceGUID As Guid = CType(Me.FrmDetails.ShowSetDevicesControl1.ActiveRow.Cells(0).Value, Guid)
             Dim switchGuid As Guid
             ' A device without a switch is passed on as Guid.Empty.
-            If (Me.FrmDetails.ShowSetDevicesControl1.ActiveRow.Cells(Schema.View.SetManagementList.Fields.FkFldSwitchID.ToString).Value Is DBNull.Value) Then
+            If (Me.FrmDetails.ShowSetDevicesControl1.ActiveRow.Cells(Schema.View.SetManagementList.Fields.SwitchGUID.ToString).Value Is DBNull.Value) Then
                 switchGuid = Guid.Empty
             Else
-                switchGuid = CType(Me.FrmDetails.ShowSetDevicesControl1.ActiveRow.Cells(Schema.View.SetManagementList.Fields.FkFldSwitchID.ToString).Value, Guid)
+                switchGuid = CType(Me.FrmDetails.ShowSetDevicesControl1.ActiveRow.Cells(Schema.View.SetManagementList.Fields.SwitchGUID.ToString).Value, Guid)
             End If
             editSetDevice(setDeviceGUID, switchGuid)
         End If

@@ -75,7 +75,7 @@ Public Class frmDirectoryActivePublishedPrimaryOnly
                                               ByVal parentForm As Form) As Boolean
             Dim ms As New Unique.Utilities.ModelState("SetManagement.LIST")
             Dim searchGroup As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
-            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schSet.Fn(SetManagementList.Fields.SetMainGuid, False), _
+            searchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(m_schSet.Fn(SetManagementList.Fields.GUID, False), _
                                                                   "=", _
                                                                   setMainGuid, _
                                                                   DbType.Guid, _
@@ -102,7 +102,7 @@ Public Class frmDirectoryActivePublishedPrimaryOnly
 
         Public ReadOnly Property SetMainGuid As Guid
             Get
-                Return CType(GetDataForField(m_schSet.FN(SetManagementList.Fields.SetMainGuid, False)), Guid)
+                Return CType(GetDataForField(m_schSet.FN(SetManagementList.Fields.GUID, False)), Guid)
             End Get
         End Property
 

@@ -55,10 +55,10 @@ Partial Public Class frm_WorkOrderDetail
             Return objddarr(0).Item(1).ToString
         ElseIf dsDevice.Tables(0).TableName = "SetManagementList" Then
             Dim objModel As DataTable = dsDevice.Tables(0)
-            Return objModel.Rows(0).Item(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.SetNo.ToString).ToString
+            Return objModel.Rows(0).Item(Unique.CAIRS.Common.Schema.View.SetManagementList.Fields.Number.ToString).ToString
         Else
             Dim objModel As DataTable = dsDevice.Tables(0)
-            Return objModel.Rows(0).Item(Unique.CAIRS.Common.Schema.View.SetManagement.Fields.Descriptor.ToString).ToString
+            Return objModel.Rows(0).Item(Unique.CAIRS.Common.Schema.View.SetManagement.Fields.Number.ToString).ToString
         End If
 
     End Function

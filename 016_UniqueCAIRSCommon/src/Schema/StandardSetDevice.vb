@@ -261,7 +261,6 @@ Namespace Schema
             Standard_Set_Miscellaneous_3
             Standard_Set_Miscellaneous_4
             Standard_Set_Miscellaneous_5
-            StandardSetDeviceKey
             DeviceName
             OrgGUID
             SetName

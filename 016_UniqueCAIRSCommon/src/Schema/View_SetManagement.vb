@@ -476,7 +476,6 @@ Namespace Schema
             LogicalPosition
             IsHuntGroup
             IsUseAsConfig
-            Descriptor
             Emergency_Location_Extension
         End Enum
     End Class

@@ -188,36 +188,22 @@ Partial Public Class View
 
         Public Enum Fields
             ChargeType
-            SetDeviceKey
-            Set_Guid
-            Switch_Guid
             IsMultilineHuntMember
             IsMultilineHuntPrimary
             IsSpeedDialGroup
-            FkFldSwitchID
             HasHuntGroup
             HasMultipleRecords
             HasSpdialGroups
             FkFldSwitchTypeID
             Address_Guid
             Ordinal0
-            TelephoneNumber
-            SetMainGuid
             SwitchGUID
-            SetNumber
-            LocalVariablePhoneNumber
-            SetMainId
-            SwitchId
-            IsAMultilineHuntMember
-            IsAMultilineHuntPrimary
-            ASW_SwitchGUID
             DeviceType
             GUID
             IsMultiLineHunt
             IsOnRoad
             IsOnAuxillary
             SwitchTYpe
-            SetNo
             DirLinePropGUID
             PhoneNumber
             Building
