@@ -374,7 +374,7 @@ Partial Public Class ConfiguredSetDevice
     Public ReadOnly Property SetTypeCategory As Unique.CAIRS.Common.Schema.SetType.CategoryType
         Get
             If SetType IsNot Nothing Then
-                Return CType(SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.TypeCat, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
+                Return CType(SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Set_Category, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
             End If
             ' For an enum-typed property, Nothing returns the zero value of CategoryType.
             Return Nothing

@@ -140,7 +140,7 @@ Partial Public Class ConfiguredSetDevice
             End If
 
             Dim newSetTypeRow = set_DataSet.Tables(SetDeviceSchema.ViewName).Rows(0)
-            newCategory = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeCategory, False))
+            newCategory = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Set_Category, False))
 
             SetType_PrimaryNumberButtonChanged = True
 
@@ -169,16 +169,16 @@ Partial Public Class ConfiguredSetDevice
                     ' set type GUIDs when both are null, and otherwise the set type GUID of the
                     ' side without a switch unit against the switch unit GUID of the other.
                     If newSetSU Is DBNull.Value AndAlso existingSetSU Is DBNull.Value Then
-                        sps = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, False))
-                        eps = SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, False))
+                        sps = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.GUID, False))
+                        eps = SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.GUID, False))
 
                     ElseIf newSetSU Is DBNull.Value Then
-                        sps = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, False))
+                        sps = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.GUID, False))
                         eps = SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SwitchUnitGUID, False))
 
                     ElseIf existingSetSU Is DBNull.Value Then
                         sps = newSetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SwitchUnitGUID, False))
-                        eps = SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeGUID, False))
+                        eps = SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.GUID, False))
                     Else
                         sps = newSetSU
                         eps = existingSetSU
@@ -345,7 +345,7 @@ Partial Public Class ConfiguredSetDevice
                 'don't update set name if set template has updated it
                 If _changingSetTypeAsResultOfSetTemplateChange = False OrElse (_changingSetTypeAsResultOfSetTemplateChange = True AndAlso String.IsNullOrEmpty(Convert.ToString(_setTemplate(SetTemplateSchema.Fn(Unique.CAIRS.Common.Schema.SetTemplate.Fields.DESCRIPTION, False)))) = True) Then
 
-                    SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Set_Name_In_Switch, SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetName, False)), False)
+                    SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Set_Name_In_Switch, SetTypeRow(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Name_In_Switch, False)), False)
 
                 End If
 
@@ -486,7 +486,7 @@ Partial Public Class ConfiguredSetDevice
 
 
         Dim oldCat = SetTypeCategory
-        Dim newCat = CType(newSet.Tables(SetDeviceSchema.ViewName).Rows(0)(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetTypeCategory, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
+        Dim newCat = CType(newSet.Tables(SetDeviceSchema.ViewName).Rows(0)(SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Set_Category, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
         Dim minButton As Integer
 
         'iterate though virtual buttons getting the lowest button number.

@@ -165,7 +165,7 @@ Partial Public Class ConfiguredSetDevice
 
         Dim setTypeGuid As Object = GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, DataRowVersion.Current)
         ' The set type table must have at least one row, or this throws.
-        Dim numAddOns As Object = SetType.Tables(_setDevice.ViewName).Rows(0)(_setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.NumAddOns, False))
+        Dim numAddOns As Object = SetType.Tables(_setDevice.ViewName).Rows(0)(_setDevice.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Expansion_Module_Count, False))
 
         If GuidHelper.IsGuidValueEmpty(GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, DataRowVersion.Proposed)) = False Then
             Dim newModel As New ModelState("FeatureKeyMapFeaturesDetailed.LIST.LISTFKMFEATS")
@@ -256,23 +256,23 @@ Partial Public Class ConfiguredSetDevice
             If onLoad = True Then Exit Sub
 
 
-            If Not setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.SetType, False)) Is DBNull.Value Then
+            If Not setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.SetTypeGUID, False)) Is DBNull.Value Then
                 ' Set before the set type is changed, so the set type change can tell it comes
                 ' from the template.
                 _changingSetTypeAsResultOfSetTemplateChange = True
                 ' The dropdown row is imported before the value is set, so the new set type has a
                 ' display row.
                 SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, False))).ImportRow(ds.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, False))).Rows(0)) 'Add to dropdown table so it can be displayed
-                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.SetType, False)), False) 'Set value of DropDown
+                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.SetTypeGUID, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.SetTypeGUID, False)), False) 'Set value of DropDown
             End If
 
             SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.LastScript, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.LastConfigureScript, False)), False)
 
-            If Not setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False)) Is DBNull.Value Then
+            If Not setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FkmGUID, False)) Is DBNull.Value Then
                 ' The same applies to the feature key map: its dropdown row is imported before its
                 ' value is set.
-                SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, False))).ImportRow(ds.Tables(Displays.DropDownTableName(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False))).Rows(0)) 'Add to dropdown table so it can be displayed
-                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FeatureKeyMap, False)), False) 'Set value of DropDown
+                SetRecord.Tables(Displays.DropDownTableName(ConfSetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, False))).ImportRow(ds.Tables(Displays.DropDownTableName(SetTemplateSchema.Fn(SetTemplate.Fields.FkmGUID, False))).Rows(0)) 'Add to dropdown table so it can be displayed
+                SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID, setTemp(SetTemplateSchema.Fn(SetTemplate.Fields.FkmGUID, False)), False) 'Set value of DropDown
             End If
 
             SetScriptFieldToValue(SetTemplateSchema.TableName, SetTemplateSchema.Fn(SetTemplate.Fields.LastConfigureScript, False), GetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.LastScript, DataRowVersion.Current), PrimaryKey, ButtonType.Standard, True, False, False, SwitchScriptTableAssoc.DataRowState.Modified, "", True)

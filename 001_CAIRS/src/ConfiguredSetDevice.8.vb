@@ -320,7 +320,7 @@ Partial Public Class ConfiguredSetDevice
         Get
             If Me.SetType Is Nothing Then Return Unique.CAIRS.Common.Schema.SetType.CategoryType.MainlineFeature
 
-            Dim returnCategory As Unique.CAIRS.Common.Schema.SetType.CategoryType = CType(Me.SetType.Tables(Me.SetDeviceSchema.ViewName).Rows(0)(Me.SetDeviceSchema.Fn(Common.Schema.View.SetDevice.Fields.SetType, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
+            Dim returnCategory As Unique.CAIRS.Common.Schema.SetType.CategoryType = CType(Me.SetType.Tables(Me.SetDeviceSchema.ViewName).Rows(0)(Me.SetDeviceSchema.Fn(Common.Schema.View.SetDevice.Fields.Set_Category, False)), Unique.CAIRS.Common.Schema.SetType.CategoryType)
             If returnCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.MainlineCO OrElse returnCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.MainlineDI Then
                 returnCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.MainlineFeature
             ElseIf returnCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.KeySet Then

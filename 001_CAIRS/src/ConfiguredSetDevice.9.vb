@@ -190,7 +190,7 @@ Partial Public Class ConfiguredSetDevice
                 ' Reads only the first row of the set type view. Main_InSet scripts as
                 ' Shared_Device and InSet as Shared. With no set type loaded, Shared_Device is
                 ' assumed.
-                cat = CByte(SetType.Tables(SetDeviceSchema.ViewName).Rows(0)(SetDeviceSchema.FN(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.SetCategoryId)))
+                cat = CByte(SetType.Tables(SetDeviceSchema.ViewName).Rows(0)(SetDeviceSchema.FN(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Set_Category)))
                 If cat = Schema.SetType.CategoryType.Main_InSet Then
                     Return Schema.SetType.CategoryType.Shared_Device
                 ElseIf cat = Schema.SetType.CategoryType.InSet Then

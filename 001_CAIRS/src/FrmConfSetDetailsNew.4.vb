@@ -320,7 +320,7 @@ Partial Public Class FrmConfSetDetailsNew
             'dont fail for missing settypes.
             If confSet.SetType IsNot Nothing Then
                 ' Reads the category from the first set type row, so that table must not be empty.
-                setCatType = confSet.SetType.Tables(confSet.SetDeviceSchema.ViewName).Rows(0)(confSet.SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Category, False))
+                setCatType = confSet.SetType.Tables(confSet.SetDeviceSchema.ViewName).Rows(0)(confSet.SetDeviceSchema.Fn(Unique.CAIRS.Common.Schema.View.SetDevice.Fields.Set_Category, False))
             End If
 
             Dim viewableFields As System.Collections.Generic.List(Of String) = confSet.GetDevicePropertiesPaneViewableFields()

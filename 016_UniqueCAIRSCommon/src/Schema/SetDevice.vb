@@ -60,18 +60,11 @@ Partial Public Class View
 		    Base_Set_Type
 		    TotalFeatureGroups
 		    TotalExpansionGroups
-		    NumAddOns
-		    SetType
-		    SetTypeCategory
 		    SwitchUnitGUID
 		    SetTypeGUID
 		    ExpansionModule1GUID
 		    ExpansionModule2GUID
-		    SetName
-		    SetCategoryId
 		    SetTypeCategoryID
-		    TypeCat
-		    Category
 		    DeviceCount
 		    SwitchGUID
 		    DataSame

@@ -199,9 +199,7 @@ Partial Public Class SetTemplate
         FeaturePackageGUID
         Addon_Name_In_Switch
         Set_Number_Assoc
-        SetType
         LastConfigureScript
-        FeatureKeyMap
         Description
         SetTemplateId
         Name
