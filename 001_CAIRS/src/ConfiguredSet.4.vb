@@ -147,7 +147,7 @@ Partial Public Class ConfiguredSet
         ' SetType_PrimaryNumberButtonChanged.
         m_SetTypeChanged = True
         ' This assumes SetMain has at least one row. Row 0 is taken as the set's main row.
-        SetRecord.Tables("SetMain").Rows(0).Item(SetMain.Fields.PrimaryButton.ToString) = controllingButton
+        SetRecord.Tables("SetMain").Rows(0).Item(SetMain.Fields.Primary_Number_Button.ToString) = controllingButton
 
 
     End Sub

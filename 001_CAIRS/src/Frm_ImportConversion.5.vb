@@ -258,7 +258,7 @@ Partial Public Class Frm_ImportConversion
 
         ' Foreign keys are linked after the GUIDs are regenerated and the mapped values are
         ' copied, so they point at this record's rows.
-        beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_SetMain_GUID.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.SetMain_GUID.ToString)
+        beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_SetMain_GUID.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.GUID.ToString)
         beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.SetButtonGUID.ToString) = beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_GUID.ToString)
         beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID.ToString) = beginModelStateDS.Tables("DirectoryLineProperties").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.GUID.ToString)
 

@@ -123,7 +123,7 @@ Partial Public Class SwitchSync
         'Starting Point to fix duplicate record or empty record issue.
         If dtDevice.Rows.Count > 0 Then 'existing button 1
             Dim drSetMain As DataRow = dtDevice.Rows(0)
-            SetMainGUID = drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.SetMain_GUID))
+            SetMainGUID = drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.GUID))
             Dim dtSetButton As DataTable = GetSetButton_SetGUID(SetMainGUID)
             Dim createNewButtonRecord = False
             If dtSetButton.Rows.Count > 0 Then
@@ -266,7 +266,7 @@ Partial Public Class SwitchSync
                 ' When the set had a feature key map, its higher buttons and the map link are
                 ' removed on a button 0 update. UpdateSetMainTable below then saves the
                 ' cleared link.
-                If drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) IsNot DBNull.Value Then
+                If drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID)) IsNot DBNull.Value Then
                     'Delete MHMAP & MLHGROUP Rec...
                     Dim fkMap As New FeatureKeyMap
                     ' This loops backwards because Delete on a row that was added but never
@@ -283,14 +283,14 @@ Partial Public Class SwitchSync
                     Next
                     UpdateSetButtonTable(dtSetButton)
 
-                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = DBNull.Value
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID)) = DBNull.Value
                 End If
 
 
                 '_____FeatureKey--->
                 drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.DeviceGuid)) = cardLKP
                 drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.ManualInstruments)) = ManualInstrument
-                drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.IsHybridDigital)) = isHybridDigital
+                drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.Hybrid_Digital)) = isHybridDigital
                 UpdateSetMainTable(dtDevice)
 
                 '_____FeatureKey<---
@@ -355,12 +355,12 @@ Partial Public Class SwitchSync
                 ' FeatureKeyMap_Guid follows the template name: a blank name clears it.
                 ' PhoneModel, in contrast, is overwritten only when a template GUID is given.
                 If FeatureKeyTemplateName = "" Then
-                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = DBNull.Value
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID)) = DBNull.Value
                 Else
-                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = FKM_GUID
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID)) = FKM_GUID
                 End If
                 If SetTypeTemplate <> Guid.Empty Then
-                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.PhoneModel)) = SetTypeTemplate
+                    drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.SetTemplateGUID)) = SetTypeTemplate
                 End If
                 drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.ManualInstruments)) = ManualInstrument
                 drSetMain(nSetMain.Fn(Common.Schema.SetMain.Fields.DeviceGuid)) = cardLKP
@@ -458,18 +458,18 @@ Partial Public Class SwitchSync
             End If
             Dim drSetMain As DataRow = dtDevice.NewRow
             SetMainGUID = Guid.NewGuid
-            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SetMain_GUID)) = SetMainGUID
-            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SetMainFk)) = switchGuid
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.GUID)) = SetMainGUID
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID)) = switchGuid
             drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.appt_fk)) = DevGUID
             If cardLKP <> Guid.Empty Then
                 drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.DeviceGuid)) = cardLKP
             End If
-            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.AssignmentPointGuid)) = SetTypeID
-            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.PhoneModel)) = SetTypeTemplate
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SetTypeGUID)) = SetTypeID
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.SetTemplateGUID)) = SetTypeTemplate
             drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.ManualInstruments)) = ManualInstrument
-            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.IsHybridDigital)) = isHybridDigital
+            drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.Hybrid_Digital)) = isHybridDigital
             If FeatureKeyTemplateName <> "" Then
-                drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMap_Guid)) = FKM_GUID
+                drSetMain.Item(nSetMain.Fn(Common.Schema.SetMain.Fields.FeatureKeyMapGUID)) = FKM_GUID
             End If
             dtDevice.Rows.Add(drSetMain)
             drBilledAssign = dtBilledAssignment.NewRow

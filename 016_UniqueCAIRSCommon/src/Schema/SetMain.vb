@@ -1135,7 +1135,6 @@ Partial Public Class SetMain
         Music_On_Hold_ID
         Music_On_Hold_Guid
         Switch_Port_Name
-        PrimaryButton
         FKM
         PortKEY
         SETTemplate
@@ -1196,7 +1195,6 @@ Partial Public Class SetMain
         Ed_Is_Digital
         LineEquipmentNumber
         SwitchPortName
-        SetMain_GUID
         SetMain_USOC
         S20
         S30
@@ -1252,14 +1250,9 @@ Partial Public Class SetMain
         CABLING_ID
         PrimaryNumberButton
         ExtensionType
-        FeatureKeyMap_Guid
         DeviceGuid
         ManualInstruments
-        IsHybridDigital
-        PhoneModel
-        SetMainFk
         appt_fk
-        AssignmentPointGuid
         DeviceTypeGUID
         SetButton_CAIRS
         Comment
