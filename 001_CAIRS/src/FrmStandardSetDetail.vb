@@ -139,7 +139,7 @@ Public Class FrmStandardSetDetail
 
         If amcDetails.IsNewRecord Then
             Dim setDeviceSchema As New StandardSetDevice
-            amcDetails.CurrentFieldValue(setDeviceSchema.Fn(StandardSetDevice.Fields.DeviceName, False), False, False, False) = "(Automatic by Switch Type)"
+            amcDetails.CurrentFieldValue(setDeviceSchema.Fn(StandardSetDevice.Fields.Set_Device_Identifier, False), False, False, False) = "(Automatic by Switch Type)"
             ' The switch is preset from the work order only when the work order is not already
             ' attached.
             If workOrder IsNot Nothing AndAlso isAttachedToWorkOrder = False Then
@@ -152,7 +152,7 @@ Public Class FrmStandardSetDetail
     End Sub
 
     Private Sub SetFacilitiesPrimaryCaption()
-        FacilitiesConnectivityControl1.PrimaryCaption = StringManip.ObjectToString(amcDetails.CurrentFieldValue(StandardSetDevice.Fields.DeviceName.ToString, True, False, False))
+        FacilitiesConnectivityControl1.PrimaryCaption = StringManip.ObjectToString(amcDetails.CurrentFieldValue(StandardSetDevice.Fields.Set_Device_Identifier.ToString, True, False, False))
     End Sub
 
 
@@ -1075,7 +1075,7 @@ Public Class FrmStandardSetDetail
     ''' </summary>
     Private Sub grdCustomerCode_ProvideRelatedAccountingData(sender As Object, e As BilledAssignmentCustomerCodeManagementControl.RelatedAccountingData)
         e.SiteGuid = GuidHelper.ObjectToGuid(amcDetails.CurrentFieldValue(StandardSetDevice.Fields.SiteGUID.ToString, True, False, False))
-        e.OrgGuid = GuidHelper.ObjectToGuid(amcDetails.CurrentFieldValue(StandardSetDevice.Fields.OrgGUID.ToString, True, False, False))
+        e.OrgGuid = GuidHelper.ObjectToGuid(amcDetails.CurrentFieldValue(StandardSetDevice.Fields.OrganizationGUID.ToString, True, False, False))
     End Sub
 
     ''' <summary>
@@ -1089,7 +1089,7 @@ Public Class FrmStandardSetDetail
         Else
             source = AccountSource.CallAccount
         End If
-        Dim orgGuidFieldName As String = StandardSetDevice.Fields.OrgGUID.ToString()
+        Dim orgGuidFieldName As String = StandardSetDevice.Fields.OrganizationGUID.ToString()
         UpdateOrgGuidFromAccountManagementChange(amcDetails, orgGuidFieldName, e, source)
     End Sub
 
@@ -1108,7 +1108,7 @@ Public Class FrmStandardSetDetail
     ''' </summary>
     Private Sub BeforeLoadCallAccounts(sender As Object, e As BeforeLoadCallAccountsEventArgs)
         Dim primaryInfo As New CalledNumberAppearanceInfo()
-        primaryInfo.DirectoryNumber = "(Set Device) " & StringManip.ObjectToString(Me(StandardSetDevice.Fields.DeviceName.ToString, True, False)).Trim()
+        primaryInfo.DirectoryNumber = "(Set Device) " & StringManip.ObjectToString(Me(StandardSetDevice.Fields.Set_Device_Identifier.ToString, True, False)).Trim()
         primaryInfo.BilledAssignmentGUID = BilledAssignmentGUIDInModel
         primaryInfo.ItemType = Unique.DTO.Table.BilledAssignment.ItemType.Standard_Set_Device
         e.LstNumbersToLoad.Add(primaryInfo)
@@ -1152,7 +1152,7 @@ Public Class FrmStandardSetDetail
         Else
             source = AccountSource.EquipmentAndServiceAccount
         End If
-        Dim orgGuidFieldName As String = StandardSetDevice.Fields.OrgGUID.ToString()
+        Dim orgGuidFieldName As String = StandardSetDevice.Fields.OrganizationGUID.ToString()
         UpdateOrgGuidFromAccountManagementChange(amcDetails, orgGuidFieldName, e, source)
     End Sub
 

@@ -210,8 +210,8 @@ Partial Public Class frm_WorkOrderDetail
 
         Dim setMngt As New Schema.View.SetManagement
         For Each drRow As DataRow In dt.Rows
-            ' CInt throws on DBNull, so every row must carry a LogicalPosition.
-            Dim i As Integer = CInt(drRow(setMngt.Fn(Schema.View.SetManagement.Fields.LogicalPosition, False))) ' ButtonNumber
+            ' CInt throws on DBNull, so every row must carry a Button_Number.
+            Dim i As Integer = CInt(drRow(setMngt.Fn(Schema.View.SetManagement.Fields.Button_Number, False))) ' ButtonNumber
             If Not unsortedRows.ContainsKey(i) Then unsortedRows.Add(i, drRow)
         Next
 

@@ -662,7 +662,7 @@ Public Class SetTypeManagement
                    For Each dr As DataRow In ds.Tables(0).Rows
 
                        newRow = m_dsSetTemplate.Tables(0).NewRow()
-                       newRow(templateSchema.Fn(Common.Schema.SetTemplate.Fields.SetTemplateGUID)) = Guid.NewGuid()
+                       newRow(templateSchema.Fn(Common.Schema.SetTemplate.Fields.GUID)) = Guid.NewGuid()
                        newRow(templateSchema.Fn(Common.Schema.SetTemplate.Fields.SetTemplateID)) = dr(templateSchema.Fn(Common.Schema.SetTemplate.Fields.SetTemplateID))
                        newRow(templateSchema.Fn(Common.Schema.SetTemplate.Fields.SetTypeGUID)) = Guid.NewGuid()
                        newRow(templateSchema.Fn(Common.Schema.SetTemplate.Fields.FieldID)) = dr(templateSchema.Fn(Common.Schema.SetTemplate.Fields.FieldID))

@@ -204,7 +204,6 @@ Partial Public Class SetTemplate
         SetTemplateId
         Name
         TemplateGUID
-        SetTemplateGUID
         FieldID
         DefaultValue
         WriteProtectFlag

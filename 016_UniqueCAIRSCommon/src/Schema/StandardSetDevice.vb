@@ -261,8 +261,6 @@ Namespace Schema
             Standard_Set_Miscellaneous_3
             Standard_Set_Miscellaneous_4
             Standard_Set_Miscellaneous_5
-            DeviceName
-            OrgGUID
             SetName
         End Enum
     End Class

@@ -473,7 +473,6 @@ Namespace Schema
             IsSubloaderScript
             IsHuntGroupScript
             IsHuntGroupMemberScript
-            LogicalPosition
             IsHuntGroup
             IsUseAsConfig
             Emergency_Location_Extension
