@@ -623,7 +623,7 @@ Partial Public Class SwitchSync
                     'In the case of feature buttons, only compare specific fields for empty follow on buttons
                     'and for main buttons of ISDNK sets.
                     If IsFieldToSkipOnNonPrimary(colName) AndAlso currentRow.DataView.Table.Columns.Contains(Schema.SetButton.Fields.ButtonKind.ToString()) Then
-                        Dim buttonType As DTO.Table.SetTypeButton.ButtonType = CType(currentRow(Schema.SetButton.Fields.ButtonType.ToString), DTO.Table.SetTypeButton.ButtonType)
+                        Dim buttonType As DTO.Table.SetTypeButton.ButtonType = CType(currentRow(Schema.SetButton.Fields.Button_Type.ToString), DTO.Table.SetTypeButton.ButtonType)
                         ' When ButtonKind does not parse, buttonValue stays 0 and the button is
                         ' handled as a follow-on.
                         Dim buttonValue As Integer

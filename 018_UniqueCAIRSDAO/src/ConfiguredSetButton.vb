@@ -260,7 +260,7 @@ Public Class ConfiguredSetButton
 
         For Each row As DataRow In buttons.Rows
             If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.None Then
-                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(Schema.View.ConfiguredSetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
         Next
 
@@ -281,7 +281,7 @@ Public Class ConfiguredSetButton
 
         For Each row As DataRow In buttons.Rows
             If CInt(row(confSetBtn.Fn(Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False))) = Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Number Then
-                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(Schema.SetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+                resultGroup.AddItemToSearch(New Utilities.Search.Item(Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonGUID.ToString, "=", row(Schema.View.ConfiguredSetButton.Fields.SetButtonGUID.ToString), DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
             End If
         Next
 

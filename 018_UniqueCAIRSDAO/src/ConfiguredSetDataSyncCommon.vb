@@ -124,14 +124,14 @@ Public Class SetSync_NotInSwitch
 
         Dim setTypeGuidColName As String = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetTypeGUID, False) & "_CAIRS"
         Dim switchGuidColName As String = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SwitchGUID, False) & "_CAIRS"
-        Dim buttonNumberColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber, False) & "_CAIRS"
-        Dim buttonTypeColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType, False) & "_CAIRS"
-        Dim buttonChannelColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.Channel, False) & "_CAIRS"
+        Dim buttonNumberColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number, False) & "_CAIRS"
+        Dim buttonTypeColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Type, False) & "_CAIRS"
+        Dim buttonChannelColName As String = m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Channel, False) & "_CAIRS"
         ' The qualified name is used with its dots removed. For example, a name "A.B" becomes
         ' column "AB_CAIRS".
         Dim setGuidColName As String = m_schSetMain.Fn(Common.Schema.SetMain.Fields.SetGUID, True).Replace(".", "") & "_CAIRS"
         ' m_buttonName and m_directoryName hold column names, not values.
-        m_buttonName = m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonName, True).Replace(".", "") & "_CAIRS"
+        m_buttonName = m_schSetButton.Fn(Common.Schema.SetButton.Fields.BUTTON_NAME, True).Replace(".", "") & "_CAIRS"
         m_directoryName = m_schDirectoryLine.Fn(Common.Schema.DirectoryLine.Fields.DirectoryName, True).Replace(".", "") & "_CAIRS"
         Dim callingTechnRestriction As String = m_schDirLineProp.Fn(Common.Schema.DirectoryLineProperties.Fields.CallingTechnicologyRestrictionIsActive, True).Replace(".", "") & "_CAIRS"
 

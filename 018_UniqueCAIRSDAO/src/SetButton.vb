@@ -293,7 +293,7 @@ Public Class SetButton
             DisBuilder.BuildDisplayDataByUserPrivileges("SetButton.InsertUpdate", _
                         m_UserPrivs, _
                         CType(p_modelState.HashTable("GUID"), Global.System.Guid), _
-                        Schema.SetButton.Fields.SetMainGUID.ToString, _
+                        Schema.SetButton.Fields.SetGUID.ToString, _
                         Nothing, Nothing, Nothing)
 
         p_modelState.HashTable.Add("DataSet", ds)
@@ -436,7 +436,7 @@ Public Class SetButton
         ' This selects every set with no row in the button table, not only sets emptied here.
         With New DAOHelper.DAOCommandBuilder(h)
             .AddRawSQLText($"SELECT {setDeviceSchema.Fn(Schema.SetMain.Fields.Siteguid, False)} FROM {setDeviceSchema.TableName} WHERE {setDeviceSchema.Fn(Schema.SetMain.Fields.Siteguid, False)}")
-            .AddRawSQLText($" NOT IN (SELECT {table.Fn(Schema.SetButton.Fields.SetMainGUID, False)} FROM {table.TableName})")
+            .AddRawSQLText($" NOT IN (SELECT {table.Fn(Schema.SetButton.Fields.SetGUID, False)} FROM {table.TableName})")
             Dim cmd As System.Data.Common.DbCommand = .BuildDbCommand(True)
             Try
                 Dim daoSetMain As New SetMain

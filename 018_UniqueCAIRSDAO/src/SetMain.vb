@@ -628,7 +628,7 @@ Public Class SetMain
             ' Adding FROM
             sqlSubSetButtonBuilder.AddFromClause()
             '   Join of Set Main, SetButon, and DirectoryLine
-            sqlSubSetButtonBuilder.AddRightOuterJoin(setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.GUID, False), setButtonSchema.TableName, setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False), True, Nothing)
+            sqlSubSetButtonBuilder.AddRightOuterJoin(setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.GUID, False), setButtonSchema.TableName, setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False), True, Nothing)
             sqlSubSetButtonBuilder.AddLeftOuterJoin(setButtonSchema.TableName, setButtonSchema.Fn(Schema.SetButton.Fields.GUID, False), dirLine.TableName, dirLine.Fn(Schema.DirectoryLine.Fields.SetButtonGUID, False), False, Nothing, False)
             ' Group by the set guid
             sqlSubSetButtonBuilder.AddGroupByClause()
@@ -649,7 +649,7 @@ Public Class SetMain
             ' Selects sets that have no SetButton row at all. The last two deletes use it.
             sqlSubSetMainBuilder.AddRawSQLText(setMainSchema.Fn(Schema.SetMain.Fields.GUID, True) & " NOT IN ( ")
             sqlSubSetMainBuilder.AddSelectClause()
-            sqlSubSetMainBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, True))
+            sqlSubSetMainBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, True))
             sqlSubSetMainBuilder.AddFromClause()
             sqlSubSetMainBuilder.AddRawSQLText(setButtonSchema.TableName)
             sqlSubSetMainBuilder.AddRawSQLText(" ) ")
@@ -681,7 +681,7 @@ Public Class SetMain
         sqlSetButtonFeaturesBuilder.AddFromClause()
         sqlSetButtonFeaturesBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlSetButtonFeaturesBuilder.AddWhereClause()
-        sqlSetButtonFeaturesBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
+        sqlSetButtonFeaturesBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
         ' Only the command text of the subquery is copied, not its parameters. This works
         ' because the subquery has none. A parameterised condition added there would lose its
         ' value.
@@ -705,7 +705,7 @@ Public Class SetMain
         sqlPickUpGroupMemberBuilder.AddFromClause()
         sqlPickUpGroupMemberBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlPickUpGroupMemberBuilder.AddWhereClause()
-        sqlPickUpGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
+        sqlPickUpGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
         sqlPickUpGroupMemberBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
         sqlPickUpGroupMemberBuilder.AddRawSQLText("))")
         Dim deleteCallPickUpGroupMember As DbCommand = sqlPickUpGroupMemberBuilder.BuildDbCommand(True)
@@ -726,7 +726,7 @@ Public Class SetMain
         sqlIntercomGroupMemberBuilder.AddFromClause()
         sqlIntercomGroupMemberBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlIntercomGroupMemberBuilder.AddWhereClause()
-        sqlIntercomGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
+        sqlIntercomGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
         sqlIntercomGroupMemberBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
         sqlIntercomGroupMemberBuilder.AddRawSQLText("))")
         Dim deleteIntercomGroupMember As DbCommand = sqlIntercomGroupMemberBuilder.BuildDbCommand(True)
@@ -740,7 +740,7 @@ Public Class SetMain
         sqlSetButtonBuilder.AddFromClause()
         sqlSetButtonBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlSetButtonBuilder.AddWhereClause()
-        sqlSetButtonBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
+        sqlSetButtonBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
         sqlSetButtonBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
         sqlSetButtonBuilder.AddRawSQLText(")")
         Dim deleteSetButton As DbCommand = sqlSetButtonBuilder.BuildDbCommand(True)

@@ -197,7 +197,7 @@ Friend Class SetSync_NotInCAIRS
             sw.Reset()
             sw.Start()
 
-            Dim strBoardNumber As String = record(Common.Schema.SetButton.Fields.ButtonNumber.ToString).ToString
+            Dim strBoardNumber As String = record(Common.Schema.SetButton.Fields.Button_Number.ToString).ToString
             Dim boardNumber As Integer
             Integer.TryParse(strBoardNumber, boardNumber)
             ' TryParse leaves 0 when the text is blank or not numeric. So "" and "abc" take
@@ -392,9 +392,9 @@ Friend Class SetSync_NotInCAIRS
         m_switchType = mySyncCommands.SwitchTypeFromSwitch.ExecuteScalar()
 
         'Primary Key and button number should be the same for num plan
-        m_buttonNumber = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber, False))
-        m_buttonType = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType, False))
-        m_buttonChannel = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.Channel, False))
+        m_buttonNumber = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number, False))
+        m_buttonType = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Type, False))
+        m_buttonChannel = record(m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Channel, False))
 
         ' The view prefixes GUID columns with their table name, so these read SetMainGUID and
         ' SetButtonGUID.

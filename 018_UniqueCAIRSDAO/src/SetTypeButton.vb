@@ -122,7 +122,7 @@ Public Class SetTypeButton
                 If v_dsSetButton.Tables(0).Rows.Count > 0 Then
                     ' ListSetButton returns rows by ButtonNumber descending, so the last row
                     ' holds the lowest number. Rows numbered 2,1,0 give 0.
-                    Dim v_setButtonVirtualNumber As Byte = v_dsSetButton.Tables(0).Rows(v_dsSetButton.Tables(0).Rows.Count - 1).Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False))
+                    Dim v_setButtonVirtualNumber As Byte = v_dsSetButton.Tables(0).Rows(v_dsSetButton.Tables(0).Rows.Count - 1).Item(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False))
 
                     'Find the set type at the same button number as the bottom most button on the set
                     myCmdFix.FindSetTypeVirtualButtonList.SetTypeGUID = v_setTypeGUID
@@ -141,7 +141,7 @@ Public Class SetTypeButton
                         ' way leaves the higher buttons already shifted.
                         For Each v_rowSetButton As DataRow In v_dsSetButton.Tables(0).Rows
                             Dim v_setButtonGUID As Guid = GuidHelper.ObjectToGuid(v_rowSetButton.Item(v_schSetButton.Fn(Schema.SetButton.Fields.GUID, False)))
-                            Dim v_buttonNumber As Byte = v_rowSetButton.Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False))
+                            Dim v_buttonNumber As Byte = v_rowSetButton.Item(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False))
                             myCmdFix.UpdateSetButtonNumber.SetButtonGUID = v_setButtonGUID
                             ' Byte plus 1 widens to Integer and narrows back into the Byte
                             ' property. A button at 255 gives 256, which throws an overflow
@@ -197,7 +197,7 @@ Public Class SetTypeButton
                           ") and x.{9} is not null" & _
                           " order by x.{0}, y.{2}, y.{1}" _
                 , "GUID" _
-                , v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False) _
+                , v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False) _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False) _
                 , v_schSetButton.TableName _
                 , v_schSetMain.TableName _
@@ -263,7 +263,7 @@ Public Class SetTypeButton
                 , v_schSetButton.TableName _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False) _
                 , v_schSetTypeBySwitchType.Fn(Schema.SetTypeBySwitchType.Fields.SwitchType, False) _
-                , v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False) _
+                , v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False) _
                 , v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False)
              ))
 
@@ -277,7 +277,7 @@ Public Class SetTypeButton
         Dim ienActualButtons = (From r As DataRow In v_dsBadButtons.Tables(0).Select()
                                 Order By r.Item("SetMainGUID"),
                                     r.Item(v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False)),
-                                    r.Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False))
+                                    r.Item(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False))
                                 Select r).GroupBy(Function(v_r) v_r.Item("SetMainGUID"))
 
         ' Here "GUID" is the set's GUID from the template query. Rows are grouped per set and
@@ -315,7 +315,7 @@ Public Class SetTypeButton
                 End If
                 Dim v_setButtonGUID As Guid = CType(v_rwButtonConfig.Item(v_schSetButton.Fn(Schema.SetButton.Fields.GUID, False)), Guid)
                 Dim v_setGUID As Guid = CType(v_grActualButtons.Key, Guid)
-                Dim v_buttonNumber As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False)))
+                Dim v_buttonNumber As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False)))
                 Dim v_virtualNubmer As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False)))
                 Dim v_setButtonSetTypeGUID As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.SetTypeGUID, False)))
                 Dim v_rwButtonList As DataRow = v_setButton.First().Skip(i).Take(1).First()
@@ -329,14 +329,14 @@ Public Class SetTypeButton
                 v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.GUID, False)) = v_setButtonGUID
                 v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False)) = v_setGUID
                 v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.SetTypeGUID, False)) = v_setButtonSetTypeGUID
-                v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False)) = v_buttonNumber
+                v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False)) = v_buttonNumber
                 v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False)) = v_virtualNubmer
                 v_ds.Tables(v_schSetButton.TableName).Rows.Add(v_rw)
                 ' AcceptChanges marks the new row Unchanged, with its current values as
                 ' originals. Setting ButtonNumber next then turns it into a single Modified
                 ' row, not an Added one, whose original value is the button's old number.
                 v_rw.AcceptChanges()
-                v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False)) = v_rwButtonList(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False))
+                v_rw.Item(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False)) = v_rwButtonList(v_schSetTypeVirtualButton.Fn(Schema.SetTypeVirtualButton.Fields.Virtual_Button_Number, False))
                 Try
                     v_schtButton.ProcessRequest(v_ms, m_UserPrivs)
                 Catch ex As Exception
@@ -819,18 +819,18 @@ Public Class SetTypeButton
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim v_builder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(m_daoHelper)
                 v_builder.AddRawSQLText("SELECT " & m_schSetButton.Fn(Schema.SetButton.Fields.GUID, True))
-                v_builder.AddRawSQLText("," & m_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, True))
+                v_builder.AddRawSQLText("," & m_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, True))
                 v_builder.AddRawSQLText(" FROM SetButton")
                 v_builder.AddRawSQLText(" WHERE ")
                 v_builder.AddSQLExpression(m_schSetButton.Fn(Schema.SetButton.Fields.SetGUID, False), "=", Guid.Empty, DbType.Guid)
                 v_builder.AddRawSQLText(" AND (")
-                ' Only buttons whose VirtualNumber equals ButtonType.Standard are listed, and no
+                ' Only buttons whose Button_Type equals ButtonType.Standard are listed, and no
                 ' property changes this value.
-                v_builder.AddSQLExpression(m_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False), "=", ButtonType.Standard, DbType.Byte)
+                v_builder.AddSQLExpression(m_schSetButton.Fn(Schema.SetButton.Fields.Button_Type, False), "=", ButtonType.Standard, DbType.Byte)
                 v_builder.AddRawSQLText(" )")
                 ' The descending order is what lets the caller take the last row as the lowest
                 ' button number.
-                v_builder.AddRawSQLText(" ORDER BY " & m_schSetButton.Fn(Schema.SetButton.Fields.ButtonNumber, False) & " DESC ")
+                v_builder.AddRawSQLText(" ORDER BY " & m_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False) & " DESC ")
                 m_dbCmd = v_builder.BuildDbCommand(True)
             End Sub
 
@@ -894,10 +894,10 @@ Public Class SetTypeButton
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim v_builder As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(m_daoHelper)
                 v_builder.AddRawSQLText("UPDATE SetButton SET ")
-                v_builder.AddRawSQLText(Schema.SetButton.Fields.ButtonNumber.ToString() & "=")
+                v_builder.AddRawSQLText(Schema.SetButton.Fields.Button_Number.ToString() & "=")
                 ' ButtonNumber is added before the GUID, so it is parameter 0 and the GUID is
                 ' parameter 1. The properties below rely on this order.
-                v_builder.AddSQLParameter(Schema.SetButton.Fields.ButtonNumber.ToString, 0, DbType.Byte)
+                v_builder.AddSQLParameter(Schema.SetButton.Fields.Button_Number.ToString, 0, DbType.Byte)
                 v_builder.AddRawSQLText(" WHERE ")
                 v_builder.AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                 m_dbCmd = v_builder.BuildDbCommand(True)

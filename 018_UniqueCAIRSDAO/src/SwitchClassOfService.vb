@@ -315,7 +315,7 @@ Public Class SwitchFeatureCode
   End Function
 
   Private Shared Function GetAddFeatureCodeCmd(ByVal dao As DAOHelper, ByVal featureGuid As Guid, ByVal switchType As Integer, ByVal category As Integer) As System.Data.Common.DbCommand
-    Return GetFeatureCmd(Schema.SwitchFeatureCode.Fields.AddFeature, dao, featureGuid, switchType, category)
+    Return GetFeatureCmd(Schema.SwitchFeatureCode.Fields.Add_Feature_Code, dao, featureGuid, switchType, category)
   End Function
 
   ''' <summary>
@@ -334,7 +334,7 @@ Public Class SwitchFeatureCode
   End Function
 
   Private Shared Function GetDeleteFeatureCodeCmd(ByVal dao As DAOHelper, ByVal featureGuid As Guid, ByVal switchType As Integer, ByVal category As Integer) As System.Data.Common.DbCommand
-    Return GetFeatureCmd(Schema.SwitchFeatureCode.Fields.RemoveFeature, dao, featureGuid, switchType, category)
+    Return GetFeatureCmd(Schema.SwitchFeatureCode.Fields.Delete_Feature_Code, dao, featureGuid, switchType, category)
   End Function
 
   Private Shared Function GetFeatureCmd(ByVal fieldName As Schema.SwitchFeatureCode.Fields, ByVal dao As DAOHelper, ByVal featureGuid As Guid, ByVal switchType As Integer, ByVal category As Integer) As System.Data.Common.DbCommand
@@ -345,12 +345,12 @@ Public Class SwitchFeatureCode
     ' Schema.SwitchFeatureCode.Fields must match the table's columns.
     bldr.AddRawSQLText("SELECT " & fieldName.ToString & " FROM ")
     ' All three keys must match. Each value is sent as a parameter named after its column.
-    bldr.AddRawSQLText(sc.TableName & " WHERE " & sc.Fn(Schema.SwitchFeatureCode.Fields.FeatureGUID) & " = ")
-    bldr.AddSQLParameter(sc.Fn(Schema.SwitchFeatureCode.Fields.FeatureGUID), featureGuid, DbType.Guid)
-    bldr.AddRawSQLText(" AND " & sc.Fn(Schema.SwitchFeatureCode.Fields.SwitchType) & " = ")
-    bldr.AddSQLParameter(sc.Fn(Schema.SwitchFeatureCode.Fields.SwitchType), switchType, DbType.Int32)
-    bldr.AddRawSQLText(" AND " & sc.Fn(Schema.SwitchFeatureCode.Fields.Category) & " = ")
-    bldr.AddSQLParameter(sc.Fn(Schema.SwitchFeatureCode.Fields.Category), category, DbType.Int32)
+    bldr.AddRawSQLText(sc.TableName & " WHERE " & sc.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID) & " = ")
+    bldr.AddSQLParameter(sc.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID), featureGuid, DbType.Guid)
+    bldr.AddRawSQLText(" AND " & sc.Fn(Schema.SwitchFeatureCode.Fields.Switch_Type) & " = ")
+    bldr.AddSQLParameter(sc.Fn(Schema.SwitchFeatureCode.Fields.Switch_Type), switchType, DbType.Int32)
+    bldr.AddRawSQLText(" AND " & sc.Fn(Schema.SwitchFeatureCode.Fields.Feature_Category) & " = ")
+    bldr.AddSQLParameter(sc.Fn(Schema.SwitchFeatureCode.Fields.Feature_Category), category, DbType.Int32)
 
     Return bldr.BuildDbCommand(True)
   End Function
@@ -364,7 +364,7 @@ Public Class SwitchFeatureCode
   ''' <remarks>Must use Manufacturer - Feature Code field.  Do not use CodeMaster as other manufacturers such as ITT and Siemens use totally different features for the same codes.</remarks>
   Public Shared Function DoGetManufacturerFeatureName(ByVal featureGUID As Guid, ByVal switchType As Integer, ByVal category As Integer) As String
     Dim dao As New DAOHelper
-    Dim cmd As System.Data.Common.DbCommand = GetFeatureCmd(Schema.SwitchFeatureCode.Fields.ManufacturerName, dao, featureGUID, switchType, category)
+    Dim cmd As System.Data.Common.DbCommand = GetFeatureCmd(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name, dao, featureGUID, switchType, category)
     Dim rtn As String
     ' Unlike the add and remove lookups, no matching row returns Nothing. A NULL column cannot
     ' be cast to String and throws InvalidCastException.

@@ -68,9 +68,9 @@ Public Class SwitchFeature
         Dim searchGroup As New Group(SearchOperator.[OR])
 
         For Each dr As DataRow In dt.Rows
-            If Not al.Contains(dr.Item(Common.Schema.SwitchFeatureCode.Fields.FeatureGUID.ToString)) Then
-                searchGroup.AddItemToSearch(New Item(Common.Schema.SwitchFeature.Fields.GUID.ToString, "=", dr.Item(Common.Schema.SwitchFeatureCode.Fields.FeatureGUID.ToString), DbType.Guid))
-                al.Add(dr.Item(Common.Schema.SwitchFeatureCode.Fields.FeatureGUID.ToString))
+            If Not al.Contains(dr.Item(Common.Schema.SwitchFeatureCode.Fields.Feature_GUID.ToString)) Then
+                searchGroup.AddItemToSearch(New Item(Common.Schema.SwitchFeature.Fields.GUID.ToString, "=", dr.Item(Common.Schema.SwitchFeatureCode.Fields.Feature_GUID.ToString), DbType.Guid))
+                al.Add(dr.Item(Common.Schema.SwitchFeatureCode.Fields.Feature_GUID.ToString))
             End If
         Next
 

@@ -97,16 +97,16 @@ Select Case key
 
                 ' CShort and CByte throw on DBNull or out-of-range values; Byte holds 0 to
                 ' 255.
-                Dim inBucket As Short = CShort(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Bucket)))
-                Dim category As Byte = CByte(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureCategory)))
+                Dim inBucket As Short = CShort(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Switch_Type)))
+                Dim category As Byte = CByte(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_Category)))
 
                 If Not IsDBNull(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name))) Then
 
                     Dim featureName As String = CStr(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name)))
-                    Dim switchFeatureCodeGUID As Guid = CType(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchFeatureGUID)), Guid)
+                    Dim switchFeatureCodeGUID As Guid = CType(dRow.Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID)), Guid)
                     Dim dt2 As DataTable = GetSwitchFeatureCode_SwitchType_FeatureCategory_ManufacturerFeatureName(inBucket, category, featureName)
                     If dt2.Rows.Count > 0 Then
-                        Dim compareGuid As Guid = CType(dt2.Rows(0).Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchFeatureGUID)), Guid)
+                        Dim compareGuid As Guid = CType(dt2.Rows(0).Item(featureCodeSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID)), Guid)
                         ' The same feature GUID means the match is the row being edited, not a
                         ' duplicate. Only the first stored match is compared.
                         If switchFeatureCodeGUID <> compareGuid Then
@@ -153,11 +153,11 @@ Select Case key
         cmd.AddRawSQLText("SELECT * FROM " & _schema.TableName)
         cmd.AddRawSQLText(" WHERE ")
 
-        cmd.AddSQLExpression(_schema.Fn(Schema.SwitchFeatureCode.Fields.Bucket), "=", switchType, DbType.Int16)
+        cmd.AddSQLExpression(_schema.Fn(Schema.SwitchFeatureCode.Fields.Switch_Type), "=", switchType, DbType.Int16)
         ' The raw text supplies the parentheses and spacing that join the three conditions
         ' with AND.
         cmd.AddRawSQLText(" AND (")
-        cmd.AddSQLExpression(_schema.Fn(Schema.SwitchFeatureCode.Fields.FeatureCategory), "=", featureCategory, DbType.Byte)
+        cmd.AddSQLExpression(_schema.Fn(Schema.SwitchFeatureCode.Fields.Feature_Category), "=", featureCategory, DbType.Byte)
         cmd.AddRawSQLText(")AND (")
         cmd.AddSQLExpression(_schema.Fn(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name), "=", manufacturerFeatureName, DbType.String)
         cmd.AddRawSQLText(")")

@@ -428,9 +428,9 @@ Partial Public Class SwitchSync
           Dim btn As New Schema.SetButton
           Dim dtSetButton As DataTable = GetSetButton_SetGUID(guidSetMain)
           For Each drSetButton As DataRow In dtSetButton.Rows
-            Dim byteButtonNumberCairs As Byte = drSetButton(btn.Fn(Schema.SetButton.Fields.ButtonNumber))
+            Dim byteButtonNumberCairs As Byte = drSetButton(btn.Fn(Schema.SetButton.Fields.Button_Number))
             If byteButtonNumberCairs = byteButtonNumber Then
-              Dim guidSetButton As Guid = drSetButton(btn.Fn(Schema.SetButton.Fields.SetButtonGUID))
+              Dim guidSetButton As Guid = drSetButton(btn.Fn(Schema.SetButton.Fields.GUID))
               Dim di As New Schema.DirectoryLine
               Dim dtDirectoryLine As DataTable = GetDirectoryLine_SetButtonGUID(guidSetButton)
               If dtDirectoryLine.Rows.Count > 0 Then

@@ -312,7 +312,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.Set_GUID, False), "=", setGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.SetGUID, False), "=", setGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -325,9 +325,9 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.Set_GUID, False), "=", setGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.SetGUID, False), "=", setGUID, DbType.Guid)
         theCommandBuilder.AddRawSQLText(" AND (")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.ButtonNumber, False), "=", buttonNumber, DbType.Byte)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButton.Fields.Button_Number, False), "=", buttonNumber, DbType.Byte)
         theCommandBuilder.AddRawSQLText(" )")
         Return theCommandBuilder.BuildDbCommand(True)
     End Function

@@ -397,7 +397,7 @@ Partial Public Class SwitchSync
         sqlCmdBuilder.AddRawSQLText(" WHERE ")
 
         '  AND (SetButtonGUID = @Guid)
-        sqlCmdBuilder.AddSQLExpression(setButtonTable.Fn(Common.Schema.SetButton.Fields.SetButtonGUID), "=", setButtonGUID, DbType.Guid)
+        sqlCmdBuilder.AddSQLExpression(setButtonTable.Fn(Common.Schema.SetButton.Fields.GUID), "=", setButtonGUID, DbType.Guid)
 
         Return sqlCmdBuilder.BuildDbCommand(True)
 

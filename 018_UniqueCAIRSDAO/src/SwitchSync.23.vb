@@ -65,7 +65,7 @@ Partial Public Class SwitchSync
     ' row's own key is newSwitchFeatureCodeGUID.
     If dtSwFC.Rows.Count > 0 Then '--record.exist = get switchfeaturecodeGUID and featureGUID
       rowSwFC = dtSwFC.Rows(0)
-      switchFeatureCodeGUID = CType(rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureGUID, False)), Guid)
+      switchFeatureCodeGUID = CType(rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID, False)), Guid)
     Else '--new record
       '--switchfeaturecode GUID
       Dim newSwitchFeatureCodeGUID As Guid = Guid.NewGuid()
@@ -92,11 +92,11 @@ Partial Public Class SwitchSync
       '   - add to the featureGUID variable of old key feature
       '   - add the record to table switchfeaturecode,  switchtype = Ewsd, FeatureGUID = variable above, fkmcategory = feature
       rowSwFC = dtSwFC.NewRow()
-      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchFeatureCodeGUID, False)) = newSwitchFeatureCodeGUID
-      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureGUID, False)) = switchFeatureCodeGUID
-      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchType, False)) = switchType
-      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.ManufacturerFeatureName, False)) = ServiceName
-      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureCategory, False)) = fkmCategory
+      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.GUID, False)) = newSwitchFeatureCodeGUID
+      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID, False)) = switchFeatureCodeGUID
+      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.Switch_Type, False)) = switchType
+      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name, False)) = ServiceName
+      rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_Category, False)) = fkmCategory
       rowSwFC(swFCSchema.Fn(Schema.SwitchFeatureCode.Fields.Permanent, False)) = False
       dtSwFC.Rows.Add(rowSwFC)
       Me.UpdateSwitchFeatureCodeTable(dtSwFC)
@@ -323,8 +323,8 @@ Partial Public Class SwitchSync
 
         If dtSwFC.Rows.Count > 0 Then
           rowSwFC = dtSwFC.Rows(0)
-          switchFeatureCodeGUID = CType(rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchFeatureCodeGUID, False)), Guid)
-          featureGUID = CType(rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureGUID, False)), Guid)
+          switchFeatureCodeGUID = CType(rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.GUID, False)), Guid)
+          featureGUID = CType(rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID, False)), Guid)
         Else
 
           '--check if exist on switchfeature table with featurehirachy = 2 (key feature)
@@ -345,13 +345,13 @@ Partial Public Class SwitchSync
           End If
 
           rowSwFC = dtSwFC.NewRow
-          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchFeatureCodeGUID, False)) = switchFeatureCodeGUID
-          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureGUID, False)) = featureGUID
-          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.SwitchType, False)) = switchType
+          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.GUID, False)) = switchFeatureCodeGUID
+          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_GUID, False)) = featureGUID
+          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.Switch_Type, False)) = switchType
           ' Storing FeatureNo here lets the lookup by manufacturer feature name find this row on
           ' the next sync.
-          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.ManufacturerFeatureName, False)) = FeatureNo
-          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.FeatureCategory, False)) = fkmCategory
+          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name, False)) = FeatureNo
+          rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.Feature_Category, False)) = fkmCategory
           rowSwFC(swfcSchema.Fn(Schema.SwitchFeatureCode.Fields.Permanent, False)) = False
 
           dtSwFC.Rows.Add(rowSwFC)

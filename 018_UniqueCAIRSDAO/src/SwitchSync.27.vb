@@ -131,7 +131,7 @@ Partial Public Class SwitchSync
                 ' the first good one, so createNewButtonRecord ends True only when no button
                 ' of the set has a line.
                 For Each drSetButton As DataRow In dtSetButton.Rows
-                    ButtonGuid = drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
+                    ButtonGuid = drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID))
                     dtDevNumPlist = GetDirectoryLine_SetButtonGUID(ButtonGuid)
 
                     If dtDevNumPlist.Rows.Count > 0 Then   'check if directoryLine exist which mean that both setbutton and directory line records are good.
@@ -146,10 +146,10 @@ Partial Public Class SwitchSync
             If dtSetButton.Rows.Count = 0 OrElse createNewButtonRecord Then  'create new setbutton record and directory record if set button record is missing or Set Button is bad
                 Dim drSetButton2 As DataRow = dtSetButton.NewRow
                 ButtonGuid = Guid.NewGuid
-                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID)) = ButtonGuid
-                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetMainGUID)) = SetMainGUID
-                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNum
-                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType)) = ButtonType.Line
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID)) = ButtonGuid
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetGUID)) = SetMainGUID
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number)) = ButtonNum
+                drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Type)) = ButtonType.Line
                 drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.VMGuid)) = 0
                 dtSetButton.Rows.Add(drSetButton2)
                 UpdateSetButtonTable(dtSetButton)
@@ -205,13 +205,13 @@ Partial Public Class SwitchSync
             ' ButtonNum match, so an unmatched number keeps working on the first button's
             ' GUID.
             Dim drFirstButton As DataRow = dtSetButton.Rows(0)
-            ButtonGuid = drFirstButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
+            ButtonGuid = drFirstButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID))
             Dim dbButtonNum As Byte
 
             For Each setButtonRow As DataRow In dtSetButton.Rows   'if existing button has PRIMARY listing
-                dbButtonNum = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber))
+                dbButtonNum = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number))
                 If ButtonNum = dbButtonNum Then
-                    ButtonGuid = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
+                    ButtonGuid = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID))
                     Exit For
                 End If
             Next
@@ -274,9 +274,9 @@ Partial Public Class SwitchSync
                     ' 0 is always kept; every higher button loses its features and its row.
                     For i As Integer = dtSetButton.Rows.Count - 1 To 0 Step -1
                         Dim drButton As DataRow = dtSetButton.Rows(i)
-                        Dim buttonNumber As Integer = drButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber))
+                        Dim buttonNumber As Integer = drButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number))
                         If buttonNumber > 0 Then
-                            Dim buttonGuidToDelete As Guid = drButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
+                            Dim buttonGuidToDelete As Guid = drButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID))
                             fkMap.DeleteExistingButtonFeatures(buttonGuidToDelete)
                             drButton.Delete()
                         End If
@@ -375,9 +375,9 @@ Partial Public Class SwitchSync
                     ' exists and has a directory line. ButtonNumberFound separates "button
                     ' without line" from "no such button", and the two choose between reusing
                     ' ButtonGuid and inserting a new button.
-                    dbButtonNum = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber))
+                    dbButtonNum = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number))
                     If ButtonNum = dbButtonNum Then
-                        ButtonGuid = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID))
+                        ButtonGuid = setButtonRow.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID))
                         dtDevNumPlist = GetDirectoryLine_SetButtonGUID(ButtonGuid)
                         If dtDevNumPlist.Rows.Count > 0 Then
                             SetButtonGUID = ButtonGuid
@@ -431,10 +431,10 @@ Partial Public Class SwitchSync
                         dsSetButton = GetSetButton_Blank()
                         Dim drSetButton2 As DataRow = dsSetButton.NewRow
                         ButtonGuid = Guid.NewGuid
-                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID)) = ButtonGuid
-                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetMainGUID)) = SetMainGUID
-                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNum
-                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType)) = ButtonType.Line
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID)) = ButtonGuid
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetGUID)) = SetMainGUID
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number)) = ButtonNum
+                        drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Type)) = ButtonType.Line
                         drSetButton2.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.VMGuid)) = 0
                         dsSetButton.Rows.Add(drSetButton2)
                         UpdateSetButtonTable(dsSetButton)
@@ -520,10 +520,10 @@ Partial Public Class SwitchSync
             Dim dtSetButton As DataTable = GetSetButton_Blank()
             Dim drSetButton As DataRow = dtSetButton.NewRow
             ButtonGuid = Guid.NewGuid
-            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonGUID)) = ButtonGuid
-            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetMainGUID)) = SetMainGUID
-            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNum
-            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.ButtonType)) = CByte(0)
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.GUID)) = ButtonGuid
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.SetGUID)) = SetMainGUID
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number)) = ButtonNum
+            drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.Button_Type)) = CByte(0)
             drSetButton.Item(nSetButton.Fn(Common.Schema.SetButton.Fields.VMGuid)) = 0
             dtSetButton.Rows.Add(drSetButton)
 

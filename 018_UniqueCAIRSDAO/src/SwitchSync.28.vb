@@ -34,7 +34,7 @@ Partial Class SwitchSync
         Dim callPickUpGroup_GUID As System.Guid
 
         For Each drSetButton In dtSetButton.Rows
-            setButton_GUID = drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButtonGUID))
+            setButton_GUID = drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.GUID))
             dtIntercomGroupMember = GetIntercomGroupMember_SetButtonGUID(setButton_GUID)
             ' Only the first membership row is used, so a button is assumed to sit in at most
             ' one intercom group.
@@ -67,8 +67,8 @@ Partial Class SwitchSync
         ' ends as the last row's GUID. If the table is empty, it keeps the value the caller
         ' passed in.
         For Each drSetButton In dtSetButton.Rows
-            drSetButton_ButtonNumber = drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.ButtonNumber))
-            setButton_GUID = drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButtonGUID))
+            drSetButton_ButtonNumber = drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.Button_Number))
+            setButton_GUID = drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.GUID))
             If drSetButton_ButtonNumber = 1 Then
                 Exit For
             End If
@@ -238,10 +238,10 @@ Partial Class SwitchSync
             dtSetButton = GetSetButton_Blank()
             drSetButton = dtSetButton.NewRow
             setButtonRec_GUID = System.Guid.NewGuid
-            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButtonGUID)) = setButtonRec_GUID
-            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.SetDeviceGUID)) = setMain_GUID
-            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.ButtonNumber)) = ButtonNumber
-            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.ButtonType)) = Unique.DTO.Table.SetTypeButton.ButtonType.Other
+            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.GUID)) = setButtonRec_GUID
+            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.SetGUID)) = setMain_GUID
+            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.Button_Number)) = ButtonNumber
+            drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.Button_Type)) = Unique.DTO.Table.SetTypeButton.ButtonType.Other
             drSetButton(setButton.Fn(Unique.CAIRS.Common.Schema.SetButton.Fields.SetCardGUID)) = 0
             dtSetButton.Rows.Add(drSetButton)
 
@@ -341,8 +341,8 @@ Partial Class SwitchSync
 
             If dtSwitchFeatureCode.Rows.Count > 0 Then
                 drSwitchFeatureCode = dtSwitchFeatureCode.Rows(0)
-                switchFeature_GUID = GuidHelper.ObjectToGuid(drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.SwitchFeature_GUID)))
-                switchFeatureCode_GUID = GuidHelper.ObjectToGuid(drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.SwitchFeatureCode_GUID)))
+                switchFeature_GUID = GuidHelper.ObjectToGuid(drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Feature_GUID)))
+                switchFeatureCode_GUID = GuidHelper.ObjectToGuid(drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.GUID)))
                 drSetButtonFeatures = dtSetButtonFeatures.NewRow
                 drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeature_GUID)) = switchFeature_GUID
                 drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SetButtonGUID)) = setButton_GUID
@@ -395,11 +395,11 @@ Partial Class SwitchSync
                 ' so the new code row is the only row it holds.
                 drSwitchFeatureCode = dtSwitchFeatureCode.NewRow
                 switchFeatureCode_GUID = System.Guid.NewGuid
-                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.SwitchFeatureCode_GUID)) = switchFeatureCode_GUID
-                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.SwitchFeature_GUID)) = switchFeature_GUID
-                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.SwitchTechnologyType)) = Switch_TechnologyType
-                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.CardType)) = cardTypeN
-                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.ManufacturerFeatureName)) = switchFeatureCode_ManufacturerFeatureName
+                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.GUID)) = switchFeatureCode_GUID
+                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Feature_GUID)) = switchFeature_GUID
+                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Switch_Type)) = Switch_TechnologyType
+                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Feature_Category)) = cardTypeN
+                drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name)) = switchFeatureCode_ManufacturerFeatureName
                 drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.IsAutoGeneratedFromDualFeatureCode)) = False
                 dtSwitchFeatureCode.Rows.Add(drSwitchFeatureCode)
                 UpdateSwitchFeatureCodeTable(dtSwitchFeatureCode)

@@ -129,11 +129,11 @@ Partial Public Class SwitchSync
                     Dim dtFC As DataTable = Common.Schema.Helpers.Utility.GetDataTableFromSchema(New Schema.SwitchFeatureCode, False, False)
                     Dim rowFC As DataRow = dtFC.NewRow
                     rowFC("GUID") = maintGuid
-                    rowFC(Schema.SwitchFeatureCode.Fields.SwitchFeatureGUID.ToString()) = newSWLFeatureGUID
+                    rowFC(Schema.SwitchFeatureCode.Fields.Feature_GUID.ToString()) = newSWLFeatureGUID
                     ' The feature code carries the byte of the actual switch type, unlike the
                     ' prefixed feature name.
-                    rowFC(Schema.SwitchFeatureCode.Fields.SwitchType.ToString()) = CByte(Me.SwitchType)
-                    rowFC(Schema.SwitchFeatureCode.Fields.FeatureCode.ToString()) = manufacturer_Feature_Name
+                    rowFC(Schema.SwitchFeatureCode.Fields.Switch_Type.ToString()) = CByte(Me.SwitchType)
+                    rowFC(Schema.SwitchFeatureCode.Fields.Manufacturer_Feature_Name.ToString()) = manufacturer_Feature_Name
                     rowFC(Schema.SwitchFeatureCode.Fields.FeatureCodeSourceID.ToString()) = CType(Schema.SwitchFeatureCode.FeatureCodeSource.Manufac, Byte)
                     rowFC(Schema.SwitchFeatureCode.Fields.IsControlledFeature.ToString()) = CType(Schema.SwitchFeatureCode.IsControlled.NotControlled, Boolean)
                     dtFC.Rows.Add(rowFC)
@@ -475,7 +475,7 @@ Partial Public Class SwitchSync
             ' row whose ButtonNumber equals it. Every other button row has it cleared so it does
             ' not count as a difference.
             If mergedRow(colName_SetMain_PrimaryNumberButton) Is DBNull.Value Then
-                If Not Object.Equals(currentRow(colName_SetMain_PrimaryNumberButton), currentRow(Schema.SetButton.Fields.ButtonNumber.ToString)) Then
+                If Not Object.Equals(currentRow(colName_SetMain_PrimaryNumberButton), currentRow(Schema.SetButton.Fields.Button_Number.ToString)) Then
                     currentRow(colName_SetMain_PrimaryNumberButton) = DBNull.Value
                 End If
             End If

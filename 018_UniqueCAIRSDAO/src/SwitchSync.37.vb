@@ -569,11 +569,11 @@ Partial Public Class SwitchSync
 				' AddSQLExpression calls: 0 SwitchType, 1 SwitchFeatureCategory, 2
 				' SwitchFeatureGUID. Reordering the calls would send each property to the wrong
 				' parameter.
-				cmd.AddSQLExpression(m_schSwitchFeatureCode.Fn(SyncSchema.SwitchFeatureCode.Fields.SwitchType), "=", CType(1, Int16), DbType.Int16)
+				cmd.AddSQLExpression(m_schSwitchFeatureCode.Fn(SyncSchema.SwitchFeatureCode.Fields.Switch_Type), "=", CType(1, Int16), DbType.Int16)
 				cmd.AddRawSQLText(" AND (")
-				cmd.AddSQLExpression(m_schSwitchFeatureCode.Fn(SyncSchema.SwitchFeatureCode.Fields.SwitchFeatureCategory), "=", CType(4, Byte), DbType.Byte)
+				cmd.AddSQLExpression(m_schSwitchFeatureCode.Fn(SyncSchema.SwitchFeatureCode.Fields.Feature_Category), "=", CType(4, Byte), DbType.Byte)
 				cmd.AddRawSQLText(") AND (")
-				cmd.AddSQLExpression(m_schSwitchFeatureCode.Fn(SyncSchema.SwitchFeatureCode.Fields.SwitchFeatureGUID), "=", Guid.Empty, DbType.Guid)
+				cmd.AddSQLExpression(m_schSwitchFeatureCode.Fn(SyncSchema.SwitchFeatureCode.Fields.Feature_GUID), "=", Guid.Empty, DbType.Guid)
 				cmd.AddRawSQLText(" )")
 
 				m_dbCmd = cmd.BuildDbCommand

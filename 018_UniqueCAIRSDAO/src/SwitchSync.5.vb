@@ -56,7 +56,7 @@ Partial Public Class SwitchSync
       ' Only the first assignment is used; any further rows are ignored.
       Dim dr As DataRow = dtDefinitelyPort.Rows(0)
       Dim directorylineguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.GUID))
-      Dim setmainguid As Guid = dr.Item(sbTmp.Fn(Schema.SetButton.Fields.SetMainGUID))
+      Dim setmainguid As Guid = dr.Item(sbTmp.Fn(Schema.SetButton.Fields.SetGUID))
       Dim setbuttonguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.SetButtonGUID))
       Dim directorylinepropertiesguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.DirLinePropsGUID))
       Dim numberplanlistingguid As Guid = dr.Item(dnlTmp.Fn(Schema.DirectoryLine.Fields.NumberPlanListingGUID))
@@ -208,7 +208,7 @@ Partial Public Class SwitchSync
           For Each drSwitchFeatureCode As DataRow In dtSwitchFeatureCode.Rows
             'GetSwitchFeatureParameter From SwitchFeatureCode
             FeatureParam = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.Fields.Delete_Feature_Code)) 'SwitchFeatureLabel to Switch Feature deactivate code
-            PortType = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.Fields.CardType))
+            PortType = drSwitchFeatureCode.Item(sfcTmp.Fn(sfcTmp.Fields.Feature_Category))
             ' The code row kept is the first whose PortType equals a nonzero PortNumber;
             ' otherwise the loop runs out and the last row's deactivate code and PortType win.
             ' With no active port, PortNumber is 0, so the last row always wins.

@@ -434,7 +434,7 @@ Namespace DataLoader.SetManagement
         ''' </summary>
         Protected Overrides ReadOnly Property FnGuid() As String
             Get
-                Return Schema.SetButton.Fields.SetMainGUID.ToString
+                Return Schema.SetButton.Fields.SetGUID.ToString
             End Get
         End Property
 
