@@ -136,7 +136,7 @@ Partial Public Class ConfiguredSet
                 ' Compare the guids and stop of there is a match
                 If CType(row(SetButtonFeaturesDetailed.Fields.SwitchFeatureGuid.ToString), Guid) = featureGuid Then
                     ' The guids match
-                    row(SetButtonFeaturesDetailed.Fields.SwitchFeatureText.ToString) = switchFeatureText
+                    row(SetButtonFeaturesDetailed.Fields.Switch_Feature_Text.ToString) = switchFeatureText
                     ' Only the first feature with this SwitchFeatureGuid gets the new text.
                     Exit For
                 End If
@@ -395,7 +395,7 @@ Partial Public Class ConfiguredSet
                 For Each feature As DataRow In buttonRow.GetChildRows(BtnFeatureRelate)
                     ' Each feature takes two lines. For example, FeatureName "X", text "Y" and
                     ' manufacturer name "Z" give "X: Y", then "    (Z)", each ending with vbLf.
-                    builder.Append(feature(SetButtonFeaturesDetailed.Fields.FeatureName.ToString).ToString() & ": " & feature(SetButtonFeaturesDetailed.Fields.SwitchFeatureText.ToString).ToString() & vbLf & Space(4) & "(" & feature(SetButtonFeaturesDetailed.Fields.ManufacturerFeatureName.ToString).ToString().Trim() & ")" & vbLf)
+                    builder.Append(feature(SetButtonFeaturesDetailed.Fields.Feature_Name.ToString).ToString() & ": " & feature(SetButtonFeaturesDetailed.Fields.Switch_Feature_Text.ToString).ToString() & vbLf & Space(4) & "(" & feature(SetButtonFeaturesDetailed.Fields.Manufacturer_Feature_Name.ToString).ToString().Trim() & ")" & vbLf)
                 Next
                 Return builder.ToString()
             Else
@@ -497,12 +497,12 @@ Partial Public Class ConfiguredSet
                 If buttonRows.Length > 1 Then
                     Dim name As String = String.Empty
                     For Each row As DataRow In buttonRows
-                        name &= ", " & row(SetButtonFeaturesDetailed.Fields.ManufacturerFeatureName.ToString).ToString()
+                        name &= ", " & row(SetButtonFeaturesDetailed.Fields.Manufacturer_Feature_Name.ToString).ToString()
                     Next
                     name = Regex.Replace(name, "^, ", "")
                     Return name
                 Else
-                    Return buttonRows(0)(SetButtonFeaturesDetailed.Fields.ManufacturerFeatureName.ToString).ToString()
+                    Return buttonRows(0)(SetButtonFeaturesDetailed.Fields.Manufacturer_Feature_Name.ToString).ToString()
                 End If
 
             End If

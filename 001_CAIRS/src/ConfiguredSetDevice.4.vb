@@ -181,7 +181,7 @@ Partial Public Class ConfiguredSetDevice
         For Each row As DataRow In btnFeatureArray
             Dim rowFeatureGuid As Guid = CType(row.Item(SchemaView.SetButtonFeaturesDetailed.Fields.SwitchFeatureGuid.ToString), Guid)
             If rowFeatureGuid = featureGuid Then
-                row.Item(SchemaView.SetButtonFeaturesDetailed.Fields.SwitchFeatureText.ToString) = switchFeatureText
+                row.Item(SchemaView.SetButtonFeaturesDetailed.Fields.Switch_Feature_Text.ToString) = switchFeatureText
                 Exit For
             End If
 
@@ -373,9 +373,9 @@ Partial Public Class ConfiguredSetDevice
                 ' Example: FeatureName "Hold", ManufacturerFeatureName "HLD" and text " H1 " give
                 ' "Hold: HLD", a new line, four spaces and "(H1)", then another new line. Each
                 ' feature adds one such block.
-                value.Append(row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.FeatureName)).ToString & ": " & _
-                             row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.ManufacturerFeatureName)).ToString & _
-                             ControlChars.NewLine & Space(4) & "(" & row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.SwitchFeatureText)).ToString().Trim & ")" & ControlChars.NewLine)
+                value.Append(row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.Feature_Name)).ToString & ": " & _
+                             row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.Manufacturer_Feature_Name)).ToString & _
+                             ControlChars.NewLine & Space(4) & "(" & row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.Switch_Feature_Text)).ToString().Trim & ")" & ControlChars.NewLine)
 
             Next
 
@@ -512,7 +512,7 @@ Partial Public Class ConfiguredSetDevice
 
                 If appendBreak Then value.Append(", ")
 
-                value.Append(row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.ManufacturerFeatureName)).ToString)
+                value.Append(row(_switchFeatures.Fn(SchemaView.SetButtonFeaturesDetailed.Fields.Manufacturer_Feature_Name)).ToString)
                 appendBreak = True
 
             Next

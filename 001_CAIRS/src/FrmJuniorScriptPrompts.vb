@@ -236,7 +236,7 @@ Public Class FrmJuniorScriptPrompts
             ' so deleted rows get a second pass below.
             For Each row As DataRow In dt.Rows
                 If row.RowState <> DataRowState.Deleted Then
-                    Dim ftGuid = CType(row(Unique.CAIRS.Common.Schema.View.SetButtonFeaturesDetailed.Fields.FTGUID.ToString()), Guid)
+                    Dim ftGuid = CType(row(Unique.CAIRS.Common.Schema.View.SetButtonFeaturesDetailed.Fields.SwitchFeatureCodeGUID.ToString()), Guid)
                     If ftGuid = codeGuid Then
                         foundRow = row
                         Exit For
@@ -251,7 +251,7 @@ Public Class FrmJuniorScriptPrompts
                     If row.RowState = DataRowState.Deleted Then
                         ' Deleted rows only expose their values through DataRowVersion.Original;
                         ' reading the current version would throw.
-                        Dim ftGuid = CType(row(Unique.CAIRS.Common.Schema.View.SetButtonFeaturesDetailed.Fields.FTGUID.ToString(), DataRowVersion.Original), Guid)
+                        Dim ftGuid = CType(row(Unique.CAIRS.Common.Schema.View.SetButtonFeaturesDetailed.Fields.SwitchFeatureCodeGUID.ToString(), DataRowVersion.Original), Guid)
 
                         If ftGuid = codeGuid Then
                             foundRow = row

@@ -57,7 +57,7 @@ Public Class SetButtonFeatures
         Dim lstDeletedListings As New List(Of Guid)
         If ADOMod.IsDatasetWithRows(dsDeleted) Then
             Dim myset As New CAIRS.Common.Schema.View.SetButtonFeaturesDetailed
-            Dim key As String = myset.Fn(CAIRS.Common.Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonFeaturesID)
+            Dim key As String = myset.Fn(CAIRS.Common.Schema.View.SetButtonFeaturesDetailed.Fields.SetButtonFeaturesGUID)
             Dim modifiedRows As DataTable = dsDeleted.Tables(0)
             For Each dr As DataRow In modifiedRows.Rows
                 ' Rows here are marked deleted, and ADO.NET only lets a deleted row be read

@@ -128,18 +128,12 @@ Partial Public Class View
             Add_Feature_Code
             Delete_Feature_Code
             SwitchFeatureCodeGUID
-            SwitchFeatureText
-            FeatureName
-            ManufacturerFeatureName
-            FTGUID
             NAME
             FeatureButtonTypeGUID
             ButtonGUID
             FeatureCategoryType
-            SetButtonFeaturesID
             SetButton_GUID
             FeatureCode
-            FeatureCategory
         End Enum
     End Class
 

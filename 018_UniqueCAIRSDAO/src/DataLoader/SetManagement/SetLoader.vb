@@ -756,7 +756,7 @@ Namespace DataLoader.SetManagement
             builder.AddAndClause()
             ' The literal is only the initial parameter value. The overloads taking a
             ' FeatureCategory replace it before querying.
-            builder.AddSQLExpression(vwTable.Fn(Schema.View.SetButtonFeaturesDetailed.Fields.FeatureCategory), "=", 4, DbType.Int32)
+            builder.AddSQLExpression(vwTable.Fn(Schema.View.SetButtonFeaturesDetailed.Fields.Category), "=", 4, DbType.Int32)
             Return builder
         End Function
 
