@@ -180,11 +180,11 @@ Public Class FeatureKeyMap
 
             'Create a SetButtonFeature record to add to the return table
             Dim dr As DataRow = sbfTable.NewRow
-            dr(Schema.SetButtonFeatures.Fields.setbuttons_guid.ToString()) = currentId
+            dr(Schema.SetButtonFeatures.Fields.SetButtonGUID.ToString()) = currentId
             dr(Schema.SetButtonFeatures.Fields.feature_status.ToString()) = feature(Schema.View.FeatureKeyMapFeaturesDetailed.Fields.feature_status.ToString())
             ' New button features always start with an empty value. Only the status is copied
             ' from the map.
-            dr(Schema.SetButtonFeatures.Fields.feature_value.ToString()) = String.Empty
+            dr(Schema.SetButtonFeatures.Fields.Switch_Feature_Text.ToString()) = String.Empty
             sbfTable.Rows.Add(dr)
         Next
 
@@ -236,7 +236,7 @@ Public Class FeatureKeyMap
         'Add the delete statement and where clause
         cmdBuilder.AddRawSQLText("DELETE FROM SetButtonFeatures WHERE ")
         'Add the setButtonGuid to the where clause
-        cmdBuilder.AddSQLExpression(Schema.SetButtonFeatures.Fields.setbuttons_guid.ToString(), "=", setButtonGuid, DbType.Guid)
+        cmdBuilder.AddSQLExpression(Schema.SetButtonFeatures.Fields.SetButtonGUID.ToString(), "=", setButtonGuid, DbType.Guid)
 
         Using cmd As DbCommand = cmdBuilder.BuildDbCommand(True)
             dao.DB.ExecuteNonQuery(cmd)

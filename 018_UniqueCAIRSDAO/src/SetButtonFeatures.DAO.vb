@@ -79,11 +79,11 @@ Public Class SetButtonFeatures
         Dim DispositionSettings As New CAIRS.Common.Schema.SetButtonFeatures
         Using dh As New DAOHelper(Nothing, Nothing, Nothing)
             Dim tableName As String = DispositionSettings.TableName
-            Dim item As New Item(DispositionSettings.Fn(CAIRS.Common.Schema.SetButtonFeatures.Fields.SetCode, False), "=", Guid.Empty, DbType.Guid)
+            Dim item As New Item(DispositionSettings.Fn(CAIRS.Common.Schema.SetButtonFeatures.Fields.SetButtonFeaturesGUID, False), "=", Guid.Empty, DbType.Guid)
             Using comm As DbCommand = BuildCommandWithoutDisplay(dh, tableName, item, Nothing, 1, "*", Nothing)
                 comm.Connection = Connection
                 comm.Transaction = Transaction
-                Dim sFieldName = DispositionSettings.Fn(CAIRS.Common.Schema.SetButtonFeatures.Fields.SetCode, False)
+                Dim sFieldName = DispositionSettings.Fn(CAIRS.Common.Schema.SetButtonFeatures.Fields.SetButtonFeaturesGUID, False)
                 For Each ListingId As Guid In lstDeletedListings
                     Dim item2 As New Item(sFieldName, "=", ListingId, DbType.Guid)
                     Dim rows As Integer = DeleteRecordsMatchingSearch(DispositionSettings.TableName, item2, dh)

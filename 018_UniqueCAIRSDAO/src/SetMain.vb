@@ -487,7 +487,7 @@ Public Class SetMain
                     Dim newRow As DataRow = tempFeaturesAdds.NewRow()
                     newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.SetMainGUID, False)) = setMainGUID
                     newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.SetButtonGUID, False)) = setButtonGUID
-                    newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.TempFeatureGUID, False)) = tempFeatureGUID
+                    newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.SwitchFeatureCodeGUID, False)) = tempFeatureGUID
                     tempFeaturesAdds.Rows.Add(newRow)
                 Next
             Next
@@ -566,7 +566,7 @@ Public Class SetMain
                 tempFeaturesForSetButtons.Item(priorSBGUID) = tempFeatures
                 tempFeatures = New List(Of Guid)
             End If
-            tempFeatures.Add(ObjectToGuid(dr(Schema.SetButtonTempFeatureAdds.Fields.TempFeatureGUID.ToString)))
+            tempFeatures.Add(ObjectToGuid(dr(Schema.SetButtonTempFeatureAdds.Fields.SwitchFeatureCodeGUID.ToString)))
             priorSBGUID = sbgGUID
         Next
         ' The last button's list is stored after the loop, because a list is only saved when

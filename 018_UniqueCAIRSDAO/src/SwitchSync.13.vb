@@ -345,7 +345,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButtonFeatures.Fields.SwitchFeature_GUID, False), "=", Guid.Empty, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButtonFeatures.Fields.SwitchFeatureGUID, False), "=", Guid.Empty, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 
@@ -358,7 +358,7 @@ Partial Public Class SwitchSync
         Dim theCommandBuilder As New DAOHelper.DAOCommandBuilder(doHelper)
         theCommandBuilder.AddRawSQLText("SELECT * From " & theTable.TableName)
         theCommandBuilder.AddRawSQLText(" WHERE ")
-        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButtonFeatures.Fields.SetButton_GUID, False), "=", setButtonGUID, DbType.Guid)
+        theCommandBuilder.AddSQLExpression(theTable.Fn(Common.Schema.SetButtonFeatures.Fields.SetButtonGUID, False), "=", setButtonGUID, DbType.Guid)
         Return theCommandBuilder.BuildDbCommand(True)
     End Function
 

@@ -344,13 +344,13 @@ Partial Class SwitchSync
                 switchFeature_GUID = GuidHelper.ObjectToGuid(drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.Feature_GUID)))
                 switchFeatureCode_GUID = GuidHelper.ObjectToGuid(drSwitchFeatureCode(switchFeatureCode.Fn(Unique.CAIRS.Common.Schema.SwitchFeatureCode.Fields.GUID)))
                 drSetButtonFeatures = dtSetButtonFeatures.NewRow
-                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeature_GUID)) = switchFeature_GUID
+                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeatureGUID)) = switchFeature_GUID
                 drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SetButtonGUID)) = setButton_GUID
-                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeatureCode_GUID)) = switchFeatureCode_GUID
+                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeatureCodeGUID)) = switchFeatureCode_GUID
                 If dummyState <> "" Then
-                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.State)) = dummyState
+                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.Switch_Feature_Text)) = dummyState
                 Else
-                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.State)) = ""
+                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.Switch_Feature_Text)) = ""
                 End If
                 dtSetButtonFeatures.Rows.Add(drSetButtonFeatures)
                 ' dtSetButtonFeatures keeps every row added for earlier entries and is passed
@@ -411,13 +411,13 @@ Partial Class SwitchSync
                 UpdateSwitchFeatureSoftwareAssociationTable(dtSwitchFeatureSoftwareAssociation)
 
                 drSetButtonFeatures = dtSetButtonFeatures.NewRow
-                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeature_GUID)) = switchFeature_GUID
+                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeatureGUID)) = switchFeature_GUID
                 drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SetButtonGUID)) = setButton_GUID
-                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeatureCode_GUID)) = switchFeatureCode_GUID
+                drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.SwitchFeatureCodeGUID)) = switchFeatureCode_GUID
                 If dummyState <> "" Then
-                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.State)) = dummyState
+                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.Switch_Feature_Text)) = dummyState
                 Else
-                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.State)) = ""
+                    drSetButtonFeatures(setButtonFeatures.Fn(Unique.CAIRS.Common.Schema.SetButtonFeatures.Fields.Switch_Feature_Text)) = ""
                 End If
                 dtSetButtonFeatures.Rows.Add(drSetButtonFeatures)
                 UpdateSetButtonFeaturesTable(dtSetButtonFeatures)

@@ -199,7 +199,7 @@ Partial Public Class SwitchSync
         ' Entries are joined with commas in row order. For example, codes "A" and "B" with
         ' parameters "1" and "" give "A-1,B".
         For Each drSBFeatures As DataRow In dtSBFeatures.Rows
-          SwitchFeatureString = drSBFeatures.Item(sbfTmp.Fn(sbfTmp.Fields.feature_value))
+          SwitchFeatureString = drSBFeatures.Item(sbfTmp.Fn(sbfTmp.Fields.Switch_Feature_Text))
           Dim featureguid As Guid = drSBFeatures.Item(sbfTmp.Fn(Schema.SetButtonFeatures.Fields.SwitchFeatureGUID))
           Dim dtSwitchFeature As DataTable = GetSwitchFeature_GUID(featureguid)
           Dim drSwitchFeature As DataRow = dtSwitchFeature.Rows(0)

@@ -479,14 +479,7 @@ Namespace Schema
           SetButtonFeaturesGUID
           Switch_Feature_Text
           SwitchFeatureCodeGUID
-          SwitchFeature_GUID
-          SwitchFeatureCode_GUID
-          State
-          SetButton_GUID
-          setbuttons_guid
           feature_status
-          feature_value
-          SetCode
       End Enum
   End Class
 
@@ -672,7 +665,6 @@ Namespace Schema
           SetMainGUID
           SetButtonGUID
           SwitchFeatureCodeGUID
-          TempFeatureGUID
       End Enum
   End Class
 
