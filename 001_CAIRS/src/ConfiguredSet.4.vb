@@ -227,13 +227,13 @@ Partial Public Class ConfiguredSet
         If e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString() Then
             rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.TMNCOS.ToString
-            CSCParentDisplayField = Schema.SwitchClassOfService.Fields.COS.ToString
+            CSCParentDisplayField = Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString() Then
             rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString())).Select("ValueKEY" & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.TMNCOR.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = Schema.SwitchClassOfRestriction.Fields.Class_Of_Restriction.ToString
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.TMNCOS.ToString Then
-            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())).Select(Schema.SwitchClassOfService.Fields.COS.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
+            rows = SetRecord.Tables.Item(Displays.DropDownTableName(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString())).Select(Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString & "='" & proposedCOSCORGUID.ToString() & "'")
             parentColumnName = Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString 'This is the column that must be updated to match the value of the primary key of the child
             CSCParentDisplayField = "ValueKEY"
         ElseIf e.Column.ColumnName = Schema.DirectoryLineProperties.Fields.TMNCOR.ToString Then

@@ -39,7 +39,7 @@ Public Class FrmClassOfService
     ''' without the user entering it.
     ''' </summary>
     Private Sub m_treeController_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
-        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Switch_GUID.ToString, m_treeController.PrimarySearchGuid)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.SwitchGUID.ToString, m_treeController.PrimarySearchGuid)
     End Sub
     Protected Overrides Function DoSave() As Boolean
         Dim dontUpdateCaption As Boolean
@@ -47,6 +47,6 @@ Public Class FrmClassOfService
         If returnVal = False Then Return dontUpdateCaption
         ' The header caption is set again only after a successful save; a failed save returns
         ' early and leaves it as it was.
-        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.ClassOfService.ToString).Header.Caption = m_actionSet.CustomCaption
+        TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString).Header.Caption = m_actionSet.CustomCaption
     End Function
 End Class

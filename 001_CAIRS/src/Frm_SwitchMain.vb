@@ -1338,7 +1338,7 @@ Public Class Frm_SwitchMain
         End If
         ' Reapplied on every open, not just at creation, because the switch type can change after
         ' this view was built.
-        m_frmSwitchCOS.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchClassOfService.Fields._2.ToString).Header.Caption = CustomKeys.ClassOfServiceName(m_switchType)
+        m_frmSwitchCOS.TreeController.m_ultraGridControl.Rows.Band.Columns.Item(SwitchClassOfService.Fields.Class_Of_Service.ToString).Header.Caption = CustomKeys.ClassOfServiceName(m_switchType)
         ShowSubForm(m_frmSwitchCOS)
     End Sub
 

@@ -248,8 +248,8 @@ Public Class DirectoryLineProperties
             ' Only the first matching row is used if a switch has several entries for the same
             ' class of service name.
             If IsDatasetWithRows(ds) Then
-                classOfServiceNameValue = ds.Tables(0).Rows(0).Item(Schema.SwitchClassOfService.Fields.ClassOfService.ToString).ToString
-                newClassOfServiceGuid = New Guid(ds.Tables(0).Rows(0).Item(Schema.SwitchClassOfService.Fields.SwitchClassOfServiceGuid.ToString).ToString)
+                classOfServiceNameValue = ds.Tables(0).Rows(0).Item(Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString).ToString
+                newClassOfServiceGuid = New Guid(ds.Tables(0).Rows(0).Item(Schema.SwitchClassOfService.Fields.GUID.ToString).ToString)
 
                 ' These values go into the row's extra columns before the script starts, because
                 ' ChangeCOSInDB reads them back from this same row on success. If they are not
@@ -402,14 +402,14 @@ Public Class DirectoryLineProperties
 
         ' Build command text 
         DBCB.AddRawSQLText("SELECT ")
-        DBCB.AddRawSQLText(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.ClassOfService, False) & ",")
-        DBCB.AddRawSQLText(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.SwitchClassOfServiceGuid, False))
+        DBCB.AddRawSQLText(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.Class_Of_Service, False) & ",")
+        DBCB.AddRawSQLText(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.GUID, False))
         DBCB.AddRawSQLText(" FROM ")
         DBCB.AddRawSQLText(switchCOSSchema.TableName)
         DBCB.AddRawSQLText(" WHERE ")
         DBCB.AddSQLExpression(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.SwitchGUID, False), "=", switchGuid, DbType.Guid)
         DBCB.AddRawSQLText(" AND ")
-        DBCB.AddSQLExpression(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.ClassOfServiceNameGuid, False), "=", classOfServiceNameGuid, DbType.Guid)
+        DBCB.AddSQLExpression(switchCOSSchema.Fn(Common.Schema.SwitchClassOfService.Fields.NameGuid, False), "=", classOfServiceNameGuid, DbType.Guid)
 
         ' Do the fill
         DBCmd = DBCB.BuildDbCommand(True)

@@ -409,7 +409,7 @@ Partial Public Class SwitchSync
       ''' </summary>
       Private Function GetCosGuid(ByVal cos As String, ByVal switchGuid As Guid) As Guid
          Dim value As Guid = GetGuidValueBySwitch(cos, switchGuid, "SwitchClassOfService",
-                                                  Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.SwitchClassOfServiceId.ToString)
+                                                  Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString)
          If value = Guid.Empty Then
             value = Guid.NewGuid
             Dim mi As New Unique.CAIRS.DAO.SwitchClassOfService

@@ -96,10 +96,10 @@ Partial Public Class SwitchSync
             strLCC = value
             Dim cmd1 As DAOHelper.DAOCommandBuilder
             cmd1 = New DAOHelper.DAOCommandBuilder(daoHelper)
-            cmd1.AddRawSQLText("SELECT " & Common.Schema.SwitchClassOfService.Fields.SwitchClassOfServiceGUID.ToString & " FROM SwitchClassOfService WHERE ")
+            cmd1.AddRawSQLText("SELECT " & Common.Schema.SwitchClassOfService.Fields.GUID.ToString & " FROM SwitchClassOfService WHERE ")
             cmd1.AddSQLExpression(Schema.SwitchClassOfService.Fields.SwitchGUID.ToString, "=", switchGUID, DbType.Guid)
             cmd1.AddRawSQLText(" AND ")
-            cmd1.AddSQLExpression(Common.Schema.SwitchClassOfService.Fields.ClassOfService.ToString, "=", value, DbType.String)
+            cmd1.AddSQLExpression(Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString, "=", value, DbType.String)
 
             Using cmd As DbCommand = cmd1.BuildDbCommand()
                 ' ExecuteScalar gives the first column of the first row. It gives Nothing when
@@ -120,9 +120,9 @@ Partial Public Class SwitchSync
                 Dim dr As DataRow
 
                 dr = dt.NewRow
-                dr(sw.Fn(Schema.SwitchClassOfService.Fields.SwitchClassOfServiceGUID)) = retObj
+                dr(sw.Fn(Schema.SwitchClassOfService.Fields.GUID)) = retObj
                 dr(sw.Fn(Schema.SwitchClassOfService.Fields.SwitchGUID)) = switchGUID
-                dr(sw.Fn(Schema.SwitchClassOfService.Fields.ClassOfService)) = value
+                dr(sw.Fn(Schema.SwitchClassOfService.Fields.Class_Of_Service)) = value
                 dt.Rows.Add(dr)
                 ' The return value is not checked; a failed insert surfaces as an exception
                 ' and is caught below.
@@ -159,7 +159,7 @@ Partial Public Class SwitchSync
         cmd.AddRawSQLText("SELECT * From " & sw.TableName)
         cmd.AddRawSQLText(" WHERE ")
 
-        cmd.AddSQLExpression(sw.Fn(Schema.SwitchClassOfService.Fields.SwitchClassOfServiceGUID), "=", Guid.Empty, DbType.Guid)
+        cmd.AddSQLExpression(sw.Fn(Schema.SwitchClassOfService.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
         Return cmd.BuildDbCommand()
     End Function

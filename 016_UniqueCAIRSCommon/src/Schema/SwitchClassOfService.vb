@@ -226,17 +226,9 @@ Namespace Schema
 		    Class_Of_Service
 		    Description
 		    NameGuid
-		    COS
-		    Switch_GUID
-		    ClassOfService
 		    ValueKey
-		    _2
-		    SwitchClassOfServiceId
-		    SwitchClassOfServiceGuid
-		    ClassOfServiceNameGuid
 		    Name
 		    ClassOfServiceLevel
-		    Fn
 		End Enum
 	End Class
 End Namespace

@@ -392,7 +392,7 @@ Namespace SwitchReportParser
                         dtClassOfService = m_DoSelectWithoutDisplay("SwitchClassOfService", portGroupSearch, True, "")
                         If dtClassOfService.Rows.Count > 0 Then
                             drClassOfService = dtClassOfService.Rows(0)
-                            classOfService = drClassOfService(cos_itcc.Fn(Common.Schema.SwitchClassOfService.Fields.Fn, False))
+                            classOfService = drClassOfService(cos_itcc.Fn(Common.Schema.SwitchClassOfService.Fields.Class_Of_Service, False))
                             dr(FullSwitchDump.FinalOutputFields.ClassOfService.ToString) = classOfService
                         End If
 
