@@ -210,9 +210,9 @@ Public NotInheritable Class SwitchFeatureConvert
         Dim SearchGroup As Group
         Dim searchList As New List(Of Unique.Utilities.Search.Item)
 
-        searchList.Add(New Unique.Utilities.Search.Item(View.SwitchFeaturesDetailed.Fields.SwitchFeatureCodeCategory.ToString, _
+        searchList.Add(New Unique.Utilities.Search.Item(View.SwitchFeaturesDetailed.Fields.Category.ToString, _
                                              "=", featureCategory, DbType.Byte, "", SimpleSqlFunctionType.None))
-        searchList.Add(New Unique.Utilities.Search.Item(View.SwitchFeaturesDetailed.Fields.SwitchId.ToString, _
+        searchList.Add(New Unique.Utilities.Search.Item(View.SwitchFeaturesDetailed.Fields.SwitchGuid.ToString, _
                                              "=", switchGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
 
 

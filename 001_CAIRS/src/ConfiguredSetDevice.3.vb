@@ -318,7 +318,7 @@ Partial Public Class ConfiguredSetDevice
                 If existingFeatureCodeGuids IsNot Nothing Then
                     For Each dr As DataRow In selectFrm.FeatureSelector1.GridTable.Rows
                         For Each guidValue In existingFeatureCodeGuids
-                            If CType(dr(SwitchFeaturesDetailed.Fields.SwitchFeatureCodeGuid.ToString), Guid) = guidValue Then
+                            If CType(dr(SwitchFeaturesDetailed.Fields.GUID.ToString), Guid) = guidValue Then
                                 dt.ImportRow(dr)
                                 ' Each grid row is imported at most once, even if its guid
                                 ' appears repeatedly in the list.

@@ -64,7 +64,7 @@ Partial Public Class ConfiguredSetDevice
                 RaiseEvent ButtonDeletedInternally(Me, New ButtonChangedEventArgs(btnNumber, btnType, 0))
             ElseIf form.ChangedFeatures Then
                 For Each row As DataRow In form.DeletedFeatures.Rows
-                    RemoveFeatureFromButton(btnNumber, btnType, 0, DirectCast(row(feat.Fn(SwitchFeaturesDetailed.Fields.SwitchFeaturesCodeGuid)), Guid), False)
+                    RemoveFeatureFromButton(btnNumber, btnType, 0, DirectCast(row(feat.Fn(SwitchFeaturesDetailed.Fields.GUID)), Guid), False)
                 Next
 
                 For Each Row As DataRow In form.AddedFeatures.Rows
@@ -85,7 +85,7 @@ Partial Public Class ConfiguredSetDevice
                 ' In this branch, added rows are only processed when DeletedFeatures is Nothing.
                 If Not form.DeletedFeatures Is Nothing Then
                     For Each row As DataRow In form.DeletedFeatures.Rows
-                        RemoveFeatureFromButton(btnNumber, btnType, 0, row(SwitchFeaturesDetailed.Fields.SwitchFeaturesCodeGuid.ToString), True)
+                        RemoveFeatureFromButton(btnNumber, btnType, 0, row(SwitchFeaturesDetailed.Fields.GUID.ToString), True)
                     Next
                 ElseIf Not form.AddedFeatures Is Nothing Then
                     For Each Row As DataRow In form.AddedFeatures.Rows
@@ -105,7 +105,7 @@ Partial Public Class ConfiguredSetDevice
             ' For non-feature buttons, deletions and additions are both applied, deletions first.
             If Not form.DeletedFeatures Is Nothing Then
                 For Each row As DataRow In form.DeletedFeatures.Rows
-                    RemoveFeatureFromButton(btnNumber, btnType, 0, DirectCast(row(feat.Fn(SwitchFeaturesDetailed.Fields.SwitchFeaturesCodeGuid)), Guid), False)
+                    RemoveFeatureFromButton(btnNumber, btnType, 0, DirectCast(row(feat.Fn(SwitchFeaturesDetailed.Fields.GUID)), Guid), False)
                 Next
             End If
             If Not form.AddedFeatures Is Nothing Then

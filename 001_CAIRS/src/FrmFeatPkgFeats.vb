@@ -54,9 +54,9 @@ Public Class FrmFeatPkgFeats
     End Function
 
     Protected Overrides Sub LoadList_AfterLoadList()
-        ' The key on SwitchFeatureGUID lets Rows.Find below match grid rows. m_features must be
+        ' The key on FeatureCodeGuid lets Rows.Find below match grid rows. m_features must be
         ' set before the list loads, and its GUIDs must be unique, or setting the key fails.
-        m_features.PrimaryKey = New DataColumn() {m_features.Columns(Schema.FeaturePackageFeatures.Fields.SwitchFeatureGUID.ToString())}
+        m_features.PrimaryKey = New DataColumn() {m_features.Columns(Schema.FeaturePackageFeatures.Fields.FeatureCodeGuid.ToString())}
         UniqueUltraGrid1.DisplayLayout.Override.ResetCellClickAction()
 
         'Add select check box here
@@ -77,14 +77,14 @@ Public Class FrmFeatPkgFeats
 
         Displays.HideColumns(UniqueUltraGrid1, { _
             Schema.View.SwitchFeaturesDetailed.Fields.Category.ToString(), _
-            Schema.View.SwitchFeaturesDetailed.Fields.SwitchFeatureGUID.ToString(), _
+            Schema.View.SwitchFeaturesDetailed.Fields.GUID.ToString(), _
             Schema.View.SwitchFeaturesDetailed.Fields.SwitchGUID.ToString(), _
             Schema.View.SwitchFeaturesDetailed.Fields.FeatureGUID.ToString(), _
             Schema.View.SwitchFeaturesDetailed.Fields.SignalingPackageGUID.ToString()})
 
 
         For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In UniqueUltraGrid1.Rows
-            Dim switcFeaturetGuid As Guid = row.Cells(Schema.View.SwitchFeaturesDetailed.Fields.SwitchFeatureGUID.ToString()).Value
+            Dim switcFeaturetGuid As Guid = row.Cells(Schema.View.SwitchFeaturesDetailed.Fields.GUID.ToString()).Value
             ' A row is checked only when its switch feature is already in the package table.
             Dim FeaturePackageRow As DataRow = m_features.Rows.Find(switcFeaturetGuid)
             If FeaturePackageRow IsNot Nothing Then

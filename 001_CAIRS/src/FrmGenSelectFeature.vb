@@ -218,7 +218,7 @@ Public Class FrmGenSelectFeature
     Private Function LoadFeatureList(ByVal filter As DataRow()) As DataTable
         Dim items As New List(Of Search.Item)
         If m_confSet IsNot Nothing Then
-            items.Add(New Search.Item(View.SwitchFeaturesDetailed.Fields.SwitchId.ToString, "=", m_confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current), DbType.Guid, "", SimpleSqlFunctionType.None))
+            items.Add(New Search.Item(View.SwitchFeaturesDetailed.Fields.SwitchGuid.ToString, "=", m_confSet.GetDeviceValue(Of Guid)(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current), DbType.Guid, "", SimpleSqlFunctionType.None))
         Else
             items.Add(New Search.Item(View.SwitchFeaturesDetailed.Fields.Switch_Type.ToString, "=", CByte(m_switchType), DbType.Byte, "", SimpleSqlFunctionType.None))
         End If
@@ -232,7 +232,7 @@ Public Class FrmGenSelectFeature
 
         Dim filterCodes As HashSet(Of Guid) = Nothing
         If filter IsNot Nothing Then filterCodes = New HashSet(Of Guid)(filter.Select(Function(r) GuidHelper.ObjectToGuid(r("GUID"))))
-        Dim categoryColumn As String = View.SwitchFeaturesDetailed.Fields.SwitchFeatureCodeCategory.ToString
+        Dim categoryColumn As String = View.SwitchFeaturesDetailed.Fields.Category.ToString
         For i As Integer = table.Rows.Count - 1 To 0 Step -1
             Dim row As DataRow = table.Rows(i)
             Dim code As Guid = GuidHelper.ObjectToGuid(row("GUID"))

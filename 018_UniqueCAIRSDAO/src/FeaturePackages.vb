@@ -96,9 +96,9 @@ Public Class FeaturePackages : Inherits DAOBase
       Next
 
       Dim fpColumn As DataColumn = ds.Tables("FeaturePackages").Columns(Common.Schema.FeaturePackages.Fields.Category.ToString)
-      ' Links the group column to the feature rows by FeatPkgGUID. DoSelect sets the same link
+      ' Links the group column to the feature rows by FeaturePkgGuid. DoSelect sets the same link
       ' as a literal string.
-      Common.Display.Properties.ColumnChildRelationship(fpColumn) = New Common.Schema.FeaturePackageFeatures().Fn(Common.Schema.FeaturePackageFeatures.Fields.FeatPkgGUID, True)
+      Common.Display.Properties.ColumnChildRelationship(fpColumn) = New Common.Schema.FeaturePackageFeatures().Fn(Common.Schema.FeaturePackageFeatures.Fields.FeaturePkgGuid, True)
 
       'Call the method that Merges other tables we need to the dataset
       Dim dsFeaturePackageFromBuilder = dBuilder.BuildDisplaySchemaByUserPrivileges(p_modelState, "FeaturePackageFeats.Select", m_UserPrivs, Nothing)
@@ -144,11 +144,11 @@ Public Class FeaturePackages : Inherits DAOBase
       Next
 
       Dim fpColumn As DataColumn = ds.Tables("FeaturePackages").Columns(Common.Schema.FeaturePackages.Fields.Category.ToString)
-      ' The value is "FeatPkgFeatures.FeatPkgGUID": the table name, then the field name.
-      Common.Display.Properties.ColumnChildRelationship(fpColumn) = "FeatPkgFeatures" & "." & Common.Schema.FeaturePackageFeatures.Fields.FeatPkgGUID.ToString
-      ' Features are fetched where FeatPkgGUID equals the package GUID, so only this package's
+      ' The value is "FeatPkgFeatures.FeaturePkgGuid": the table name, then the field name.
+      Common.Display.Properties.ColumnChildRelationship(fpColumn) = "FeatPkgFeatures" & "." & Common.Schema.FeaturePackageFeatures.Fields.FeaturePkgGuid.ToString
+      ' Features are fetched where FeaturePkgGuid equals the package GUID, so only this package's
       ' features load.
-      Dim tables2 = dBuilder.BuildDisplayDataByUserPrivileges("FeaturePackageFeats.Select", m_UserPrivs, CType(modState.HashTable("GUID"), Guid), Common.Schema.FeaturePackageFeatures.Fields.FeatPkgGUID.ToString, Nothing, Nothing, Nothing)
+      Dim tables2 = dBuilder.BuildDisplayDataByUserPrivileges("FeaturePackageFeats.Select", m_UserPrivs, CType(modState.HashTable("GUID"), Guid), Common.Schema.FeaturePackageFeatures.Fields.FeaturePkgGuid.ToString, Nothing, Nothing, Nothing)
       For Each dt As DataTable In tables2.Tables
         If ds.Tables.Contains(dt.TableName) Then
           ' Tables with the same name are merged rather than skipped.

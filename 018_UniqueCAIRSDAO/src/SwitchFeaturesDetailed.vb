@@ -138,7 +138,7 @@ Public Class SwitchFeaturesDetailed
                 Dim mySchema As New Schema.View.SwitchFeaturesDetailed
 
                 myCommand.AddRawSQLText("SELECT " & mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.GUID) & " FROM " & mySchema.ViewName & " WHERE ")
-                myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.SwitchFeatureCodeGUID), "=", SwitchFeatureCodeGUID, DbType.Guid)
+                myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.GUID), "=", SwitchFeatureCodeGUID, DbType.Guid)
 
                 featureGuid = GuidHelper.ObjectToGuid(daoHelper.DB.ExecuteScalar(myCommand.BuildDbCommand(True)))
 
@@ -199,13 +199,13 @@ Public Class SwitchFeaturesDetailed
                 End If
 
                 myCommand.AddRawSQLText("SELECT ")
-                myCommand.AddRawSQLText(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.SwitchFeatureCodeGUID))
+                myCommand.AddRawSQLText(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.GUID))
                 myCommand.AddRawSQLText(" FROM " & mySchema.ViewName & " WHERE ")
-                myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.FeatureMaskCode), "=", manufacturerFeatureName, DbType.String)
+                myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.Manufacturer_Feature_Name), "=", manufacturerFeatureName, DbType.String)
                 myCommand.AddRawSQLText(" AND ")
                 myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
                 myCommand.AddRawSQLText(" AND ")
-                myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.FeatureType), "=", featureType, DbType.Int32)
+                myCommand.AddSQLExpression(mySchema.FN(Schema.View.SwitchFeaturesDetailed.Fields.Category), "=", featureType, DbType.Int32)
 
                 Dim val As New Object
                 val = daoHelper.DB.ExecuteScalar(myCommand.BuildDbCommand(True))

@@ -122,8 +122,6 @@ Namespace Schema
             FeaturePkgGuid
             FeatureCodeGuid
             GUID
-            SwitchFeatureGUID
-            FeatPkgGUID
         End Enum
     End Class
 

@@ -131,17 +131,9 @@ Partial Public Class View
             Delete_Sort_Order
             GenericFeatureCodeId
             StandardLineFeature
-            SwitchFeatureCodeCategory
-            SwitchId
             COMPONENT_ID
-            SwitchFeatureCodeGuid
             OrderNo
-            SwitchFeatureGUID
             SignalingPackageGUID
-            SwitchFeaturesCodeGuid
-            FeatureName
-            FeatureMaskCode
-            FeatureType
         End Enum
     End Class
 
