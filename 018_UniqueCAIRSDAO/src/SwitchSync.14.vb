@@ -283,10 +283,10 @@ Partial Public Class SwitchSync
         builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_SetDevice.Fields.Port), "=", portName, DbType.String)
         builder.AddRawSQLText(" )")
         builder.AddRawSQLText(" AND (")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_SetDevice.Fields.Directory_Number), "=", directoryNumber, DbType.String)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_SetDevice.Fields.Number), "=", directoryNumber, DbType.String)
         builder.AddRawSQLText(" )")
         builder.AddRawSQLText(" AND (")
-        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_SetDevice.Fields.Button_Numbers), "=", buttonNumber, DbType.String)
+        builder.AddSQLExpression(rec.Fn(Schema.SwitchReports_EWSD_SetDevice.Fields.ButtonNumber), "=", buttonNumber, DbType.String)
         builder.AddRawSQLText(" )")
 
         Return builder.BuildDbCommand(True)

@@ -292,7 +292,7 @@ Partial Public Class SwitchSync
                     ' The ButtonNumber and SetGUID columns are read through the button view's
                     ' field names. Those names must match columns of dtReturn. ButtonNumber is
                     ' Byte, so this branch runs only for button 0 or 1.
-                    setDeviceButtonNumber = newRow.Item(dvcButtonsSet.Fn(View.SwitchSyncSetDeviceButtonList.Fields.ButtonNumber))
+                    setDeviceButtonNumber = newRow.Item(dvcButtonsSet.Fn(View.SwitchSyncSetDeviceButtonList.Fields.Button_Number))
                     If setDeviceButtonNumber < 2 Then
 
                         Dim cSetGUI = newRow.Item(dvcButtonsSet.Fn(View.SwitchSyncSetDeviceButtonList.Fields.SetGUID))
@@ -316,7 +316,7 @@ Partial Public Class SwitchSync
                                 setGUID = CType(cSetGUID, Guid)
 
                                 'SetButtonNumber
-                                setDeviceButtonNumber = newRowButton.Item(dvcButtonsSet.Fn(View.SwitchSyncSetDeviceButtonList.Fields.ButtonNumber))
+                                setDeviceButtonNumber = newRowButton.Item(dvcButtonsSet.Fn(View.SwitchSyncSetDeviceButtonList.Fields.Button_Number))
                                 'PageVariant
                                 setPageVariant = CType(newRowButton.Item(dvcButtonsSet.Fn(View.SwitchSyncSetDeviceButtonList.Fields.PageVariant)), Byte)
                                 'Comment

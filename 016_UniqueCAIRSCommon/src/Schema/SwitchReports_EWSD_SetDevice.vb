@@ -188,24 +188,13 @@ Partial Public Class SwitchReports_EWSD_SetDevice
         DataClassOfRestrictionGUID
         PortBoardNo
         GUID
-        Directory_Number
-        Button_Numbers
-        Extension_Number
         STN
-        PortNo
         Set_Name
-        CallAppNum
         Features
-        LCC
-        DataLCC
         OFCV
         Port_Type
         MAC_GUID
         MAC_GUID_Difference
-        FKM
-        Pickup_Group
-        Intercom
-        Ring_Type
     End Enum
 End Class
 End Namespace

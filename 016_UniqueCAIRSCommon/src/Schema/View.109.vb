@@ -243,7 +243,6 @@ Partial Public Class View
 		    Button_Number
 		    CallPickUp_GroupName
 		    Ring_Type
-		    ButtonNumber
 		    SetDeviceButtonSetting
 		    SetDevice
 		    ButtonLayout

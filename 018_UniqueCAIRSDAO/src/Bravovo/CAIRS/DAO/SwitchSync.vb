@@ -102,7 +102,7 @@ Partial Public Class SwitchSync
             UpdateSyncDetails_SyncStatus_SwitchSyncLog(m_RequestID, "14% done. Filtering Switch data for comparison. This step could take a while for switch data to be pased out")
 
             ' The first cut of switch rows uses SearchText against the extension and STN columns.
-            Dim dtSwitchData As DataTable = Do_PerformSetDeviceSync_CompareTables_FilterNumbers(dtSwitchDumpData, l_SearchText, lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Extension_Number, False), lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.STN, False))
+            Dim dtSwitchData As DataTable = Do_PerformSetDeviceSync_CompareTables_FilterNumbers(dtSwitchDumpData, l_SearchText, lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Number, False), lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.STN, False))
 
             Dim l_SwPortsList As New List(Of String)
             ' Every port that holds a matching number is collected, and all dump rows on those
@@ -112,7 +112,7 @@ Partial Public Class SwitchSync
                 UpdateSyncDetails_SyncStatus_SwitchSyncLog(m_RequestID, "16% done. Filtering Switch data for comparison. This step could take a while for switch data to be pased out")
 
                 For Each drSwitchPorts As DataRow In dtSwitchData.Rows
-                    Dim l_Switch_PortName As String = CStr(drSwitchPorts.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.PortNo, False)))
+                    Dim l_Switch_PortName As String = CStr(drSwitchPorts.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Port, False)))
                     ' Rows without a port are left out of the list, so they cannot widen the port
                     ' filter.
                     If "" <> l_Switch_PortName Then
@@ -123,8 +123,8 @@ Partial Public Class SwitchSync
                     UpdateSyncDetails_SyncStatus_SwitchSyncLog(m_RequestID, "18% done. Filtering Switch data for comparison. This step could take a while for switch data to be pased out")
                     ' Number matches that have no port would be dropped by the port filter on the
                     ' next line. They are taken first and merged back in.
-                    Dim dtSwitchDataNumber As DataTable = Do_PerformSetDeviceSync_CompareTables_FilterNumbersNOPorts(dtSwitchData, l_SearchText, lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Extension_Number, False), lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.STN, False), lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.PortNo, False))
-                    dtSwitchData = Do_PerformSetDeviceSync_CompareTables_FilterPorts(dtSwitchDumpData, l_SwPortsList, lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.PortNo, False))
+                    Dim dtSwitchDataNumber As DataTable = Do_PerformSetDeviceSync_CompareTables_FilterNumbersNOPorts(dtSwitchData, l_SearchText, lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Number, False), lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.STN, False), lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Port, False))
+                    dtSwitchData = Do_PerformSetDeviceSync_CompareTables_FilterPorts(dtSwitchDumpData, l_SwPortsList, lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Port, False))
                     dtSwitchData.Merge(dtSwitchDataNumber)
                 End If
                 ' The full dump is cleared only on this path. With "X" the filtered table is the
@@ -227,8 +227,8 @@ Partial Public Class SwitchSync
                         ' Single quotes are doubled so a port or extension that contains an
                         ' apostrophe cannot break the DataTable.Select expression. The STN is
                         ' checked row by row below, not in the filter.
-                        Dim l_SearchString As String = "[" & lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.PortNo, False) & "]= '" & l_Equipment_No.ToString.Replace("'", "''") & "'"
-                        l_SearchString = l_SearchString & " and [" & lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Extension_Number, False) & "]= '" & l_Ext_Name.ToString.Replace("'", "''") & "'"
+                        Dim l_SearchString As String = "[" & lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Port, False) & "]= '" & l_Equipment_No.ToString.Replace("'", "''") & "'"
+                        l_SearchString = l_SearchString & " and [" & lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Number, False) & "]= '" & l_Ext_Name.ToString.Replace("'", "''") & "'"
                         Dim dtr_SearchString As DataRow() = dtSwitchData.Select(l_SearchString)
                         If dtr_SearchString.Length > 0 Then
                             For Each lrow_dtSwitchData As DataRow In dtr_SearchString
@@ -295,8 +295,8 @@ Partial Public Class SwitchSync
                         Sync_Timer = Now()
                         UpdateSyncDetails_SyncStatus_SwitchSyncLog(m_RequestID, "50-89% done. Comparing switch data: " & CairsData_ID & " out of " & dtSwitchData.Rows.Count)
                     End If
-                    Dim l_Switch_TN As String = Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.PortNo, False))))
-                    l_Switch_Port_Name = Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Extension_Number, False))))
+                    Dim l_Switch_TN As String = Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Port, False))))
+                    l_Switch_Port_Name = Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Number, False))))
                     l_Switch_Set_Name = Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Set_Name, False))))
                     ' This runs one query per switch row. A port that is missing from the ports
                     ' table gets card type order 255. That value then counts as not equipped and
@@ -317,24 +317,24 @@ Partial Public Class SwitchSync
                         End If
                     End If
 
-                    If Not lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallAppNum, False)) Is System.DBNull.Value Then
-                        If Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallAppNum, False)))) = "" Then
+                    If Not lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallAppearanceNumber, False)) Is System.DBNull.Value Then
+                        If Trim(CStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallAppearanceNumber, False)))) = "" Then
                             l_Switch_CallAppNum = 0
                         Else
-                            l_Switch_CallAppNum = CType(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallAppNum, False)), Byte)
+                            l_Switch_CallAppNum = CType(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallAppearanceNumber, False)), Byte)
                         End If
                     End If
 
                     Dim l_Switch_Features As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Features, False))))
-                    Dim l_Switch_LCC As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.LCC, False)))
-                    Dim l_Switch_DataLCC As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.DataLCC, False)))
+                    Dim l_Switch_LCC As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.LineClassCodeGUID, False)))
+                    Dim l_Switch_DataLCC As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.DataLineClassCodeGUID, False)))
                     Dim l_Switch_OFCV As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.OFCV, False)))
                     Dim l_Switch_Port_Type As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Port_Type, False)))
                     Dim l_Switch_MAC_GUID As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.MAC_GUID, False)))
                     Dim l_Switch_MAC_GUID_difference As Guid = GuidHelper.ObjectToGuid(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.MAC_GUID_Difference, False)))
-                    Dim l_Switch_FKM As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.FKM, False))))
-                    Dim l_Switch_PickupGroup As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Pickup_Group, False))))
-                    Dim l_Switch_Intercom As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Intercom, False))))
+                    Dim l_Switch_FKM As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.FeatureKeyMap, False))))
+                    Dim l_Switch_PickupGroup As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.CallPickUpGroup, False))))
+                    Dim l_Switch_Intercom As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.IntercomGroup, False))))
 
                     ' Only the switch intercom value is reordered. The CAIRS value is compared as
                     ' stored, so it has to be kept in the same order to match.
@@ -352,7 +352,7 @@ Partial Public Class SwitchSync
                             l_Switch_RAX = Integer.Parse(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.RAX, False)).ToString())
                         End If
                     End If
-                    Dim l_Switch_Ring_Type As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.Ring_Type, False))))
+                    Dim l_Switch_Ring_Type As String = Trim(StringManip.ObjectToCStr(lrow_dtSwitchData.Item(lData_SwitchReports_EWSD_SetDevice.Fn(SwitchReports_EWSD_SetDevice.Fields.RingType, False))))
 
                     If l_CardTypeOrder = 0 Then
                         l_Equipped = False
