@@ -1026,9 +1026,9 @@ Public Class DirectoryLine
 												   FROM {setTypeVirtualButton.TableName}
 												   GROUP BY  {setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID)}) AS derivedSetTypeVirtButton ON 
 											 {setTypeBySwitchType.Fn(Common.Schema.SetTypeBySwitchType.Fields.GUID, True)}= derivedSetTypeVirtButton.{setTypeVirtualButton.Fn(Common.Schema.SetTypeVirtualButton.Fields.GUID)} AND 
-											 {setButton.Fn(Common.Schema.SetButton.Fields.PATNumberPlanButtonNumber, True)}  >= derivedSetTypeVirtButton.LowestButtonNumberOnSet
+											 {setButton.Fn(Common.Schema.SetButton.Fields.Button_Number, True)}  >= derivedSetTypeVirtButton.LowestButtonNumberOnSet
 					WHERE        ({dirLine.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID, True)} = @NumberPlanListingGUID)
-					ORDER BY {setButton.Fn(Common.Schema.SetButton.Fields.NumberPlanButtonNumber, True)} , {setButton.Fn(Common.Schema.SetButton.Fields.PATNumberPlanButtonNumber, True)} 
+					ORDER BY {setButton.Fn(Common.Schema.SetButton.Fields.Button_Number, True)} , {setButton.Fn(Common.Schema.SetButton.Fields.Button_Number, True)} 
 
 				IF @PrimaryDirLineGUID IS NOT NULL
 				Update {dirLine.TableName}

@@ -171,7 +171,7 @@ Public Class FeatureKeyMap
                 currentId = Guid.NewGuid
                 Dim setBtnRow As DataRow = setButtonTable.NewRow
                 setBtnRow(Schema.SetButton.Fields.guid.ToString()) = currentId
-                setBtnRow(Schema.SetButton.Fields.set_guid.ToString()) = setGuid
+                setBtnRow(Schema.SetButton.Fields.SetGUID.ToString()) = setGuid
                 setBtnRow(Schema.SetButton.Fields.feature_guid.ToString()) = feature_guid
                 setBtnRow(Schema.SetButton.Fields.keymap_guid.ToString()) = keymap_guid
                 setButtonTable.Rows.Add(setBtnRow)

@@ -122,7 +122,7 @@ Friend Class SetSync_OutOfSync
     setButtonRow = setButtonRows(0)
     ' This is the stored button number. PrepSetMain and the billed-name lookup compare it with
     ' m_primaryKey, so only the primary button changes SetMain.
-    Dim btnNumber As Integer = CInt(setButtonRow(m_schSetButton.Fn(Common.Schema.SetButton.Fields._Button)))
+    Dim btnNumber As Integer = CInt(setButtonRow(m_schSetButton.Fn(Common.Schema.SetButton.Fields.Button_Number)))
 
     swTime.Reset()
     swTime.Start()
@@ -403,11 +403,11 @@ Friend Class SetSync_OutOfSync
     Dim sm As New Common.Schema.SetButton
     Dim dl As New Common.Schema.DirectoryLine
 
-    If record(sm.Fn(Common.Schema.SetButton.Fields._Button) & "_CAIRS") Is DBNull.Value Then
+    If record(sm.Fn(Common.Schema.SetButton.Fields.Button_Number) & "_CAIRS") Is DBNull.Value Then
       Return ""
     End If
 
-    Dim btnNumber As Integer = CInt(record(sm.Fn(Common.Schema.SetButton.Fields._Button) & "_CAIRS"))
+    Dim btnNumber As Integer = CInt(record(sm.Fn(Common.Schema.SetButton.Fields.Button_Number) & "_CAIRS"))
     If btnNumber = m_primaryKey Then
       Dim dlGUID As Guid
       dlGUID = GuidHelper.ObjectToGuid(record(dl.Fn(Common.Schema.DirectoryLine.Fields.NumberPlanListingGUID)))

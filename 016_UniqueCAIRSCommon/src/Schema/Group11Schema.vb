@@ -189,14 +189,9 @@ Namespace Schema
           Channel
           ButtonTypeId
           NameKey
-          SetButtonGUID
-          SetDeviceGUID
           SetCardGUID
           SetID
           ButtonKind
-          SetMainGUID
-          ButtonName
-          Set_GUID
           feature_guid
           keymap_guid
           VirtualNumber
@@ -210,14 +205,10 @@ Namespace Schema
           Position
           ButtonLabel
           Directory_Line_GUID
-          ButtonGUID
           VMGuid
-          PATNumberPlanButtonNumber
-          NumberPlanButtonNumber
           PortAppearance_Position
           PortAppearance_Number
           FunctionKey
-          _Button
           _Port
           Program_Key_Type_
           ' Columns the client's set management (001 ConfiguredSet*, FrmConfSetDetailsNew, EWSDManagement ...) names; nullable, added under the session-8 ruling.
