@@ -487,7 +487,7 @@ Public Class SetMain
                     Dim newRow As DataRow = tempFeaturesAdds.NewRow()
                     newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.SetMainGUID, False)) = setMainGUID
                     newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.SetButtonGUID, False)) = setButtonGUID
-                    newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.TempFeatureGUID, False)) = tempFeatureGUID
+                    newRow(sbtfa.Fn(Schema.SetButtonTempFeatureAdds.Fields.SwitchFeatureCodeGUID, False)) = tempFeatureGUID
                     tempFeaturesAdds.Rows.Add(newRow)
                 Next
             Next
@@ -566,7 +566,7 @@ Public Class SetMain
                 tempFeaturesForSetButtons.Item(priorSBGUID) = tempFeatures
                 tempFeatures = New List(Of Guid)
             End If
-            tempFeatures.Add(ObjectToGuid(dr(Schema.SetButtonTempFeatureAdds.Fields.TempFeatureGUID.ToString)))
+            tempFeatures.Add(ObjectToGuid(dr(Schema.SetButtonTempFeatureAdds.Fields.SwitchFeatureCodeGUID.ToString)))
             priorSBGUID = sbgGUID
         Next
         ' The last button's list is stored after the loop, because a list is only saved when
@@ -628,7 +628,7 @@ Public Class SetMain
             ' Adding FROM
             sqlSubSetButtonBuilder.AddFromClause()
             '   Join of Set Main, SetButon, and DirectoryLine
-            sqlSubSetButtonBuilder.AddRightOuterJoin(setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.GUID, False), setButtonSchema.TableName, setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False), True, Nothing)
+            sqlSubSetButtonBuilder.AddRightOuterJoin(setMainSchema.TableName, setMainSchema.Fn(Schema.SetMain.Fields.GUID, False), setButtonSchema.TableName, setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False), True, Nothing)
             sqlSubSetButtonBuilder.AddLeftOuterJoin(setButtonSchema.TableName, setButtonSchema.Fn(Schema.SetButton.Fields.GUID, False), dirLine.TableName, dirLine.Fn(Schema.DirectoryLine.Fields.SetButtonGUID, False), False, Nothing, False)
             ' Group by the set guid
             sqlSubSetButtonBuilder.AddGroupByClause()
@@ -649,7 +649,7 @@ Public Class SetMain
             ' Selects sets that have no SetButton row at all. The last two deletes use it.
             sqlSubSetMainBuilder.AddRawSQLText(setMainSchema.Fn(Schema.SetMain.Fields.GUID, True) & " NOT IN ( ")
             sqlSubSetMainBuilder.AddSelectClause()
-            sqlSubSetMainBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, True))
+            sqlSubSetMainBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, True))
             sqlSubSetMainBuilder.AddFromClause()
             sqlSubSetMainBuilder.AddRawSQLText(setButtonSchema.TableName)
             sqlSubSetMainBuilder.AddRawSQLText(" ) ")
@@ -681,11 +681,11 @@ Public Class SetMain
         sqlSetButtonFeaturesBuilder.AddFromClause()
         sqlSetButtonFeaturesBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlSetButtonFeaturesBuilder.AddWhereClause()
-        sqlSetButtonFeaturesBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
+        sqlSetButtonFeaturesBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
         ' Only the command text of the subquery is copied, not its parameters. This works
         ' because the subquery has none. A parameterised condition added there would lose its
         ' value.
-        sqlSetButtonFeaturesBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
+        sqlSetButtonFeaturesBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(False).CommandText.ToString)
         sqlSetButtonFeaturesBuilder.AddRawSQLText("))")
         Dim deleteSetButtonFeatures As DbCommand = sqlSetButtonFeaturesBuilder.BuildDbCommand(True)
         helpDAO.ExecutionManager.ExecuteNonQuery(deleteSetButtonFeatures)
@@ -705,8 +705,8 @@ Public Class SetMain
         sqlPickUpGroupMemberBuilder.AddFromClause()
         sqlPickUpGroupMemberBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlPickUpGroupMemberBuilder.AddWhereClause()
-        sqlPickUpGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
-        sqlPickUpGroupMemberBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
+        sqlPickUpGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
+        sqlPickUpGroupMemberBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(False).CommandText.ToString)
         sqlPickUpGroupMemberBuilder.AddRawSQLText("))")
         Dim deleteCallPickUpGroupMember As DbCommand = sqlPickUpGroupMemberBuilder.BuildDbCommand(True)
         helpDAO.ExecutionManager.ExecuteNonQuery(deleteCallPickUpGroupMember)
@@ -726,8 +726,8 @@ Public Class SetMain
         sqlIntercomGroupMemberBuilder.AddFromClause()
         sqlIntercomGroupMemberBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlIntercomGroupMemberBuilder.AddWhereClause()
-        sqlIntercomGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
-        sqlIntercomGroupMemberBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
+        sqlIntercomGroupMemberBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
+        sqlIntercomGroupMemberBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(False).CommandText.ToString)
         sqlIntercomGroupMemberBuilder.AddRawSQLText("))")
         Dim deleteIntercomGroupMember As DbCommand = sqlIntercomGroupMemberBuilder.BuildDbCommand(True)
         helpDAO.ExecutionManager.ExecuteNonQuery(deleteIntercomGroupMember)
@@ -740,8 +740,8 @@ Public Class SetMain
         sqlSetButtonBuilder.AddFromClause()
         sqlSetButtonBuilder.AddRawSQLText(setButtonSchema.TableName)
         sqlSetButtonBuilder.AddWhereClause()
-        sqlSetButtonBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetMainGUID, False) & " IN (")
-        sqlSetButtonBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(True).CommandText.ToString)
+        sqlSetButtonBuilder.AddRawSQLText(setButtonSchema.Fn(Schema.SetButton.Fields.SetGUID, False) & " IN (")
+        sqlSetButtonBuilder.AddRawSQLText(sqlSubSetButtonBuilder.BuildDbCommand(False).CommandText.ToString)
         sqlSetButtonBuilder.AddRawSQLText(")")
         Dim deleteSetButton As DbCommand = sqlSetButtonBuilder.BuildDbCommand(True)
         helpDAO.ExecutionManager.ExecuteNonQuery(deleteSetButton)
@@ -756,7 +756,7 @@ Public Class SetMain
         sqlAssignmentBuilder.AddRawSQLText(assignmentSchema.TableName)
         sqlAssignmentBuilder.AddWhereClause()
         sqlAssignmentBuilder.AddRawSQLText(assignmentSchema.Fn(Schema.Assignment.Fields.SetGUID, True) & " IN (")
-        sqlAssignmentBuilder.AddRawSQLText(sqlSubSetMainBuilder.BuildDbCommand(True).CommandText.ToString)
+        sqlAssignmentBuilder.AddRawSQLText(sqlSubSetMainBuilder.BuildDbCommand(False).CommandText.ToString)
         sqlAssignmentBuilder.AddRawSQLText(")")
         Dim deleteAssignment As DbCommand = sqlAssignmentBuilder.BuildDbCommand(True)
         helpDAO.ExecutionManager.ExecuteNonQuery(deleteAssignment)
@@ -771,7 +771,7 @@ Public Class SetMain
         sqlSetMainBuilder.AddRawSQLText(setMainSchema.TableName)
         sqlSetMainBuilder.AddWhereClause()
         sqlSetMainBuilder.AddRawSQLText(setMainSchema.Fn(Schema.SetMain.Fields.GUID, True) & " IN (")
-        sqlSetMainBuilder.AddRawSQLText(sqlSubSetMainBuilder.BuildDbCommand(True).CommandText.ToString)
+        sqlSetMainBuilder.AddRawSQLText(sqlSubSetMainBuilder.BuildDbCommand(False).CommandText.ToString)
         sqlSetMainBuilder.AddRawSQLText(")")
         Dim deleteSetMain As DbCommand = sqlSetMainBuilder.BuildDbCommand(True)
         helpDAO.ExecutionManager.ExecuteNonQuery(deleteSetMain)
