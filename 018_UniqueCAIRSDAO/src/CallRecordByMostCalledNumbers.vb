@@ -41,28 +41,28 @@ Public Class CallRecordByMostCalledNumbers
     Dim ds As DataSet
     With p_modelState.HashTable
       If .Contains("BillingStartDate") Then
-        whereCondition1 &= tblCallRecord.Fn(Schema.CallRecord.Fields.CallDateTimeStart, False) & ">='" & .Item("BillingStartDate").ToString.Replace("'", "''") & "' AND "
+        whereCondition1 &= tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Date, False) & ">='" & .Item("BillingStartDate").ToString.Replace("'", "''") & "' AND "
       End If
       If .Contains("BillingEndDate") Then
-        whereCondition1 &= tblCallRecord.Fn(Schema.CallRecord.Fields.CallDateTimeStart, False) & "<='" & .Item("BillingEndDate").ToString.Replace("'", "''") & "' AND "
+        whereCondition1 &= tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Date, False) & "<='" & .Item("BillingEndDate").ToString.Replace("'", "''") & "' AND "
       End If
     End With
     cb.AddRawSQLText("SELECT ")
     cb.AddRawSQLText(topXPercent)
-    cb.AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.CallingPhone, False))
+    cb.AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Extension, False))
     cb.AddCommaToSQLText()
-    cb.AddRawSQLText("COUNT(" & tblCallRecord.Fn(Schema.CallRecord.Fields.CallingPhone, False) & ") AS " & TOTAL_CALLS)
+    cb.AddRawSQLText("COUNT(" & tblCallRecord.Fn(Schema.CallRecord.Fields.Extension, False) & ") AS " & TOTAL_CALLS)
     cb.AddRawSQLText(" FROM " & tblCallRecord.TableName)
     cb.AddRawSQLText(" INNER JOIN " & tblOrgData.TableName)
-    cb.AddRawSQLText(" ON " & tblCallRecord.Fn(Schema.CallRecord.Fields.Org, True) & "=" & tblOrgData.Fn(Schema.OrgData.Fields.OrgId, True))
+    cb.AddRawSQLText(" ON " & tblCallRecord.Fn(Schema.CallRecord.Fields.OrgGUID, True) & "=" & tblOrgData.Fn(Schema.OrgData.Fields.OrgId, True))
     cb.AddRawSQLText(" LEFT OUTER JOIN " & tblOrgTCOAssoc.TableName)
-    cb.AddRawSQLText(" ON " & tblOrgTCOAssoc.Fn(Schema.OrgTCOAssoc.Fields.TCOGUID, True) & "=" & tblCallRecord.Fn(Schema.CallRecord.Fields.Org, True))
+    cb.AddRawSQLText(" ON " & tblOrgTCOAssoc.Fn(Schema.OrgTCOAssoc.Fields.TCOGUID, True) & "=" & tblCallRecord.Fn(Schema.CallRecord.Fields.OrgGUID, True))
     ' Excludes null, empty and space-only calling numbers.
-    cb.AddRawSQLText(" WHERE " & whereCondition1 & "LTRIM(ISNULL(" & tblCallRecord.Fn(Schema.CallRecord.Fields.CallingPhone, False) & ",''))!=''")
+    cb.AddRawSQLText(" WHERE " & whereCondition1 & "LTRIM(ISNULL(" & tblCallRecord.Fn(Schema.CallRecord.Fields.Extension, False) & ",''))!=''")
     ' Filtering on the association GUID drops the rows that the left join leaves unmatched, so
     ' only calls of the chosen carrier remain.
     cb.AddRawSQLText(" AND " & tblOrgTCOAssoc.Fn(Schema.OrgTCOAssoc.Fields.GUID, True) & "='" & Convert.ToString(p_modelState.HashTable.Item("TCOGUID")).Replace("'", "''") & "' GROUP BY ")
-    cb.AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.CallingPhone, False) & " ORDER BY ")
+    cb.AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.Extension, False) & " ORDER BY ")
     cb.AddRawSQLText(TOTAL_CALLS & " DESC")
     ds = helper.DB.ExecuteDataSet(cb.BuildDbCommand(True))
     Common.Display.Utilities.RemoveUnderscoresFromColumnNames(ds)

@@ -75,7 +75,7 @@ Public Class CellPhone : Inherits DAOBase
 
         'Load object from Db (can be deleted object)
         Using cellPhoneLoadFromDB As New StandardLoadByRelatedString(Of DTO.Table.CellPhoneMain.DTOBasic)
-            cellPhoneLoadFromDB.SearchStringFieldName = cellphoneFilter
+            cellPhoneLoadFromDB.SearchStringFieldName = CellPhoneMain.Fields.Telephone_Number.ToString
             Dim cellphoneDTO As DTO.Table.CellPhoneMain.DTOBasic = cellPhoneLoadFromDB.TryLoadFirst(hashKey)
 
             'if cell phone doest not exist in configCentral DB create it
@@ -93,7 +93,7 @@ Public Class CellPhone : Inherits DAOBase
         'GetCellPhoneListSP
         Dim viewSchema As New CellPhoneList
         'SortField
-        Dim sortField As String = " ORDER BY " & viewSchema.Fn(CellPhoneList.Fields.TelephoneNumber, False)
+        Dim sortField As String = " ORDER BY " & viewSchema.Fn(CellPhoneList.Fields.Telephone_Number, False)
 
         Dim accessDao As New DAOHelper(Nothing, Nothing, Nothing)
 
@@ -129,15 +129,15 @@ Public Class CellPhone : Inherits DAOBase
 
             'Still need to check that the site limiter is empty in this case
             If UserPrivileges.IsLimitedBySite Then
-                limits.AddGroupToSearch(UserPrivileges.LimitBySiteAddSearch(viewSchema.ViewName, viewSchema.Fn(CellPhoneList.Fields.Site_GUID, False), False))
+                limits.AddGroupToSearch(UserPrivileges.LimitBySiteAddSearch(viewSchema.ViewName, viewSchema.Fn(CellPhoneList.Fields.SiteGUID, False), False))
             End If
 
             If UserPrivileges.IsLimitedByAccount Then
-                limits.AddGroupToSearch(UserPrivileges.LimitByAccountAddSearch(viewSchema.ViewName, viewSchema.Fn(CellPhoneList.Fields.AccountGUID, False)))
+                limits.AddGroupToSearch(UserPrivileges.LimitByAccountAddSearch(viewSchema.ViewName, viewSchema.Fn(CellPhoneList.Fields.BillingAccountGUID, False)))
             End If
 
             If UserPrivileges.IsLimitedByOrg Then
-                limits.AddGroupToSearch(UserPrivileges.LimitByOrgAddSearch(viewSchema.ViewName, viewSchema.Fn(CellPhoneList.Fields.Org_GUID, False)))
+                limits.AddGroupToSearch(UserPrivileges.LimitByOrgAddSearch(viewSchema.ViewName, viewSchema.Fn(CellPhoneList.Fields.OrganizationGUID, False)))
             End If
 
         Else
@@ -210,13 +210,13 @@ Public Class CellPhone : Inherits DAOBase
             ' The entry must hold a boxed Guid; a string value fails the cast.
             siteGUID = CType(modState.HashTable("Site_GUID"), Guid)
             sqlCmd.AddRawSQLText(" AND ")
-            sqlCmd.AddSQLExpression(viewSchema.Fn(CellPhoneList.Fields.Site_GUID, False), "=", siteGUID, DbType.Guid)
+            sqlCmd.AddSQLExpression(viewSchema.Fn(CellPhoneList.Fields.SiteGUID, False), "=", siteGUID, DbType.Guid)
         End If
 
         If modState.HashTable.Contains("OrgGUID") Then
             orgGUID = CType(modState.HashTable("OrgGUID"), Guid)
             sqlCmd.AddRawSQLText(" AND ")
-            sqlCmd.AddSQLExpression(viewSchema.Fn(CellPhoneList.Fields.Org_GUID, False), "=", orgGUID, DbType.Guid)
+            sqlCmd.AddSQLExpression(viewSchema.Fn(CellPhoneList.Fields.OrganizationGUID, False), "=", orgGUID, DbType.Guid)
         End If
 
         Dim sqlDB = sqlCmd.BuildDbCommand(True)
@@ -278,14 +278,14 @@ Public Class CellPhone : Inherits DAOBase
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.SiteGUID, True),
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.CommitmentStartDate, True),
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.BillingAccount, True),
-                                           schemaCellPhoneMain.Fn(CellPhoneMain.Fields.TelephoneNumber, True),
+                                           schemaCellPhoneMain.Fn(CellPhoneMain.Fields.Telephone_Number, True),
                                            schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.Fn_CustomerCodes_GUID, True),
                                            schemaBillingCustomerCode.Fn(Common.Schema.BillingCustomerCode.Fields.Customer_Name, True),
                                            WorkOrderAdjustable.Fields.FK_Hidden1.ToString,
                                            schemaCellPhoneMain.TableName,
                                            schemaCellPhoneCustomerCode.ViewName,
                                            schemaCellPhoneMain.Fn(CellPhoneMain.Fields.GUID, True),
-                                           schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.FK_CellPhoneMainGUID, True),
+                                           schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.GUID, True),
                                            schemaBillingCustomerCode.TableName,
                                            schemaCellPhoneCustomerCode.Fn(CellPhoneCustomerCode.Fields.Fn_CustomerCodes_GUID, True),
                                            schemaBillingCustomerCode.Fn(Common.Schema.BillingCustomerCode.Fields.GUID, True),

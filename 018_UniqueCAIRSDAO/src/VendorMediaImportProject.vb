@@ -31,7 +31,7 @@ Public Class VendorMediaImportProject
   ''' </summary>
   Dim schcallRecord As New Common.Schema.CallRecord
   Dim fldCallPrjGUID As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.VendorMediaImportProjectGuid)
-  Dim fldCallGrpGUID As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.VendorMediaImportProjectGroupGuid)
+  Dim fldCallGrpGUID As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.VendorMediaImportPrjGroupGUID)
   Dim schBillItemAssigned As New View.EquipmentServiceItemAssignedList
   Dim fldBASPrjGUID As String = schBillItemAssigned.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportProjectGuid)
   Dim fldBASGrpGUID As String = schBillItemAssigned.Fn(Common.Schema.EquipmentServiceAssignedItem.Fields.VendorMediaImportPrjGroupGUID)
@@ -226,7 +226,7 @@ Public Class VendorMediaImportProject
     dsrchba.AddItemToSearch(New Utilities.Search.Item(fldBASBillGUID, " IS NOT ", DBNull.Value, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None))
     countBillAssignment = ExecuteScalarBySearch(New DAOHelper, schBillItemAssigned.ViewName, "COUNT(*)", dsrchba)
 
-    Dim fldcoBilledPeriod As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.BilledPeriod)
+    Dim fldcoBilledPeriod As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.BilledHistoryGUID)
     Dim dsrchco As New Utilities.Search.Group
     dsrchco.AddItemToSearch(New Utilities.Search.Item(fldCallPrjGUID, "=", projectGUID, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None))
     dsrchco.AddItemToSearch(New Utilities.Search.Item(fldcoBilledPeriod, " IS NOT ", DBNull.Value, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None))
@@ -246,7 +246,7 @@ Public Class VendorMediaImportProject
     dsrchba.AddItemToSearch(New Utilities.Search.Item(fldBASBillGUID, " IS NOT ", DBNull.Value, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None))
     countBillAssignment = ExecuteScalarBySearch(New DAOHelper, schBillItemAssigned.ViewName, "COUNT(*)", dsrchba)
 
-    Dim fldcoBilledPeriod As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.BilledPeriod)
+    Dim fldcoBilledPeriod As String = schcallRecord.Fn(Common.Schema.CallRecord.Fields.BilledHistoryGUID)
     Dim dsrchco As New Utilities.Search.Group
     dsrchco.AddItemToSearch(New Utilities.Search.Item(fldCallGrpGUID, "=", groupGUID, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None))
     dsrchco.AddItemToSearch(New Utilities.Search.Item(fldcoBilledPeriod, " IS NOT ", DBNull.Value, DbType.Guid, , Utilities.Search.SimpleSqlFunctionType.None))

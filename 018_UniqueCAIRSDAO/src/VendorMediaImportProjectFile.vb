@@ -134,13 +134,13 @@ Public Class VendorMediaImportProjectFile
     ' Nested CallRecord class for accessing fields and tablename 
     Private schCallRecord As New Schema.CallRecord
     Private fldImpPrjGUID As String = schCallRecord.Fn(Schema.CallRecord.Fields.VendorMediaImportProjectGUID)
-    Private fldImpGrpGUID As String = schCallRecord.Fn(Schema.CallRecord.Fields.VendorMediaImportProjectGroupGUID)
-    Private fldImpFileGUID As String = schCallRecord.Fn(Schema.CallRecord.Fields.VendorMediaProjectFileGUID)
-    Private fldCellPhoneImp As String = schCallRecord.Fn(Schema.CallRecord.Fields.CellPhoneImport)
-    Private fldCallType As String = schCallRecord.Fn(Schema.CallRecord.Fields.CallType)
-    Private fldCallDate As String = schCallRecord.Fn(Schema.CallRecord.Fields.CallDate)
+    Private fldImpGrpGUID As String = schCallRecord.Fn(Schema.CallRecord.Fields.VendorMediaImportPrjGroupGUID)
+    Private fldImpFileGUID As String = schCallRecord.Fn(Schema.CallRecord.Fields.VendorMediaImportPrjFileGUID)
+    Private fldCellPhoneImp As String = schCallRecord.Fn(Schema.CallRecord.Fields.Cell_Phone_Imported)
+    Private fldCallType As String = schCallRecord.Fn(Schema.CallRecord.Fields.Call_Type)
+    Private fldCallDate As String = schCallRecord.Fn(Schema.CallRecord.Fields.Call_Date)
     Private fldCallTime As String = View.CallRecordList.Fields.Call_Time.ToString
-    Private fldCallCost As String = schCallRecord.Fn(Schema.CallRecord.Fields.CallCost)
+    Private fldCallCost As String = schCallRecord.Fn(Schema.CallRecord.Fields.Cost)
     Private fldCallDura As String = schCallRecord.Fn(Schema.CallRecord.Fields.Duration)
     Private m_fldCallExtension As String = schCallRecord.Fn(Schema.CallRecord.Fields.Extension)
     Private schTypeMapping As New Schema.VendorMediaImportTemplateCallType
@@ -2197,7 +2197,7 @@ Public Class VendorMediaImportProjectFile
                 builder.Reset()
 
                 Dim tblCall As New Schema.CallRecord
-                Dim fldImpPrjFileGUIDCall As String = tblCall.Fn(Schema.CallRecord.Fields.VendorMediaProjectFileGUID)
+                Dim fldImpPrjFileGUIDCall As String = tblCall.Fn(Schema.CallRecord.Fields.VendorMediaImportPrjFileGUID)
                 Dim fldOriginalImpFileGUIDCall As String = tblCall.Fn(Schema.CallRecord.Fields.OriginalVendorMediaImportFileGUID)
 
                 builder.AddRawSQLText("SELECT COUNT(*) FROM " & tblCall.TableName)
@@ -2233,7 +2233,7 @@ Public Class VendorMediaImportProjectFile
         Dim tableName As String
 
         With New Schema.CallRecord
-            fldVendorMediaProjectFileGUID = .Fn(Schema.CallRecord.Fields.VendorMediaProjectFileGUID)
+            fldVendorMediaProjectFileGUID = .Fn(Schema.CallRecord.Fields.VendorMediaImportPrjFileGUID)
 
             tableName = .TableName
         End With

@@ -479,16 +479,6 @@ Partial Public Class CallRecord
         TelephoneExtension
         CallType
         Foreign_Currency_Cost
-        Number
-        CallDate
-        BillHistoryGuid
-        BillingAccountCodeGuid
-        BillingOrgGuid
-        BillExtStatus
-        BillingAccountSubGuid
-        BillingSiteGuid
-        AuthCode
-        ImportedDate
         Reimbursable
         BilledHistoryRecordGUID
         ChargeSummaryGUID
@@ -503,21 +493,14 @@ Partial Public Class CallRecord
         ConvertedUsing
         Bill
         Chosen
-        VendorMediaImportProjectGroupGUID
-        VendorMediaProjectFileGUID
-        CellPhoneImport
         CallCost
         OriginalVendorMediaImportFileGUID
-        BilledPeriod
         CallTypeRef
         BillingExecutionGUID
         DirectoryNumber
         CallDurationMinutes
         CallStartDateTime
         CallRecordGUID
-        CallDateTimeStart
-        CallingPhone
-        Org
         UseDateTime
         EndTime
         ChargeableDuration

@@ -141,7 +141,6 @@ Partial Public Class View
             Cell_Misc_4
             Cell_Misc_5
             Fn_CustomerCodes_GUID
-            FK_CellPhoneMainGUID
         End Enum
     End Class
 

@@ -208,10 +208,6 @@ Partial Public Class View
             Account_Number
             Billing_Start_Date
             ResourceManagerGUID
-            TelephoneNumber
-            Site_GUID
-            AccountGUID
-            Org_GUID
             UserGUID
         End Enum
     End Class
