@@ -118,7 +118,7 @@ Public Class FrmCallTypeDetail
 
                 ' Links each new pricing row to the call type being edited, so the insert stores
                 ' it under that parent.
-                makedRowManager.UpdateFieldIfFound(defaultPricing.Fn(UCE_CallTypePricing.Fields.FkCallTypeGuid), m_CallTypeGuid)
+                makedRowManager.UpdateFieldIfFound(defaultPricing.Fn(UCE_CallTypePricing.Fields.CallTypeGUID), m_CallTypeGuid)
 
                 ' New rows start with zero standard durations and prices, PricePer 15, Calile 10
                 ' and IsAutoInsert False.

@@ -165,9 +165,9 @@ Public Class RepriceCallsRequest
                 ' longest matching prefix.
                 DAOBuilder.AddRawSQLText("SELECT * FROM " & m_schDialCodes.TableName)
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(Common.Schema.UCE_DialCodes.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(Common.Schema.UCE_DialCodes.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(Common.Schema.UCE_DialCodes.Fields.Prefix), "=", String.Empty, DbType.String)
+                DAOBuilder.AddSQLExpression(m_schDialCodes.fn(Common.Schema.UCE_DialCodes.Fields.Code), "=", String.Empty, DbType.String)
                 DAOBuilder.AddRawSQLText(" )")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
@@ -340,7 +340,7 @@ Public Class RepriceCallsRequest
                 DAOBuilder.AddRawSQLText(" WHERE ")
                 DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
-                DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schCallDialRateZoneAssoc.fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" )")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
@@ -591,7 +591,7 @@ Public Class RepriceCallsRequest
 
                 DAOBuilder.AddRawSQLText("SELECT " & m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.GUID, True) & " FROM UCE_CallTypes")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.Call_Record_Type), "=", String.Empty, DbType.String)
+                DAOBuilder.AddSQLExpression(m_schCallTypes.fn(Common.Schema.UCE_CallTypes.Fields.Call_Type), "=", String.Empty, DbType.String)
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
             End Sub
@@ -662,15 +662,15 @@ Public Class RepriceCallsRequest
                 m_daoHelper = New DAOHelper
                 Dim DAOBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
 
-                DAOBuilder.AddRawSQLText("SELECT " & m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Rate_Value, True) & " FROM UCE_ExchangeRate")
+                DAOBuilder.AddRawSQLText("SELECT " & m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Conversion_Rate, True) & " FROM UCE_ExchangeRate")
                 DAOBuilder.AddRawSQLText(" WHERE ")
-                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Base_Call_Pricing_Group), "=", Guid.Empty, DbType.Guid)
+                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                 DAOBuilder.AddRawSQLText(" AND (")
                 ' The comparison is strict, so a rate that becomes effective on ConversionDate
                 ' is not used for that date.
-                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Effective_Date), "<", Date.Today, DbType.Date)
+                DAOBuilder.AddSQLExpression(m_schExchangeRate.fn(Common.Schema.UCE_ExchangeRate.Fields.Conversion_Date), "<", Date.Today, DbType.Date)
                 DAOBuilder.AddRawSQLText(" )")
-                DAOBuilder.AddRawSQLText(" ORDER BY " & Common.Schema.UCE_ExchangeRate.Fields.Effective_Date.ToString & " DESC")
+                DAOBuilder.AddRawSQLText(" ORDER BY " & Common.Schema.UCE_ExchangeRate.Fields.Conversion_Date.ToString & " DESC")
 
                 m_dbCmd = DAOBuilder.BuildDbCommand(True)
             End Sub
@@ -1687,11 +1687,11 @@ Public Class RepriceCallsRequest
         Dim drCallTypePricing As DataRow = CmdCallTypePricing_DT.Rows(0)
 
         Dim callTypePricing_GUID As Guid =
-         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.callTypePricingGUID)))
+         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.GUID)))
         Dim dialCodesGroupGUID As Guid =
-         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGUID)))
+         GuidHelper.ObjectToGuid(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID)))
         Dim useDistanceRatesHiddenZone As Boolean =
-         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.UseDistanceRates)), Boolean)
+         CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Use_Zone_Billing)), Boolean)
         Dim first_Period As Integer =
          CType(drCallTypePricing(myCmdPricing.CallTypePricing.SchCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.first_Period)), Integer)
         Dim first_Cost As Single =
@@ -1720,7 +1720,7 @@ Public Class RepriceCallsRequest
             If repriceDialCodes_DT.Rows.Count <> 0 Then
                 Dim drDialCode As DataRow = repriceDialCodes_DT.Rows(0)
                 Dim dialCodeGUID As Guid = GuidHelper.ObjectToGuid(
-                    drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.DialCodeGUID)))
+                    drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.GUID)))
                 CountryNew = Trim(
                     StringManip.ObjectToCStr(
                         drDialCode(myCmdPricing.DialCode.SchDialCode.Fn(Common.Schema.UCE_DialCodes.Fields.country))))

@@ -164,7 +164,7 @@ Public Class UCE_CallDialRateZoneAssoc
         m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
 
         ' Primary Key : UCE_DialCodes.Guid
-        '               UCE_DialCodes.CallPricingGroupGUID
+        '               UCE_DialCodes.DialCodesGroupGUID
         Dim cb As New DAOHelper.DAOCommandBuilder(m_daoHelper)
         cb.AddRawSQLText("SELECT " & m_schUCE_DialCodes.Fn(Schema.UCE_DialCodes.Fields.Guid, True) & " FROM UCE_DialCodes")
         cb.AddRawSQLText(" WHERE ")
@@ -172,7 +172,7 @@ Public Class UCE_CallDialRateZoneAssoc
         ' code Guid and 1 is the group Guid. Moving an expression breaks that mapping.
         cb.AddSQLExpression(m_schUCE_DialCodes.Fn(Schema.UCE_DialCodes.Fields.Guid), "=", Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(" AND (")
-        cb.AddSQLExpression(m_schUCE_DialCodes.Fn(Schema.UCE_DialCodes.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
+        cb.AddSQLExpression(m_schUCE_DialCodes.Fn(Schema.UCE_DialCodes.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
         cb.AddRawSQLText(" )")
         m_dbCmd = cb.BuildDbCommand(True)
       End Sub
@@ -777,7 +777,7 @@ Public Class UCE_CallDialRateZoneAssoc
     cb.Reset()
 
 
-    cb.AddRawSQLText("Select " & sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.GUID) & "," & sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.CallPricingGroupGUID))
+    cb.AddRawSQLText("Select " & sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.GUID) & "," & sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.DialCodesGroupGUID))
     cb.AddRawSQLText(" FROM " & sdaCallDialRateZone.TableName)
     dbCmd = cb.BuildDbCommand(True)
 
@@ -800,7 +800,7 @@ Public Class UCE_CallDialRateZoneAssoc
           ' For Each CallDialRateZone
 
           For Each drData2 As DataRow In (dsData2.Tables(0).Rows)
-            CallPricingGroupGuid = GuidHelper.ObjectToGuid(drData2.Item(sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.CallPricingGroupGUID)))
+            CallPricingGroupGuid = GuidHelper.ObjectToGuid(drData2.Item(sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.DialCodesGroupGUID)))
             CallDialRateZoneGuid = GuidHelper.ObjectToGuid(drData2.Item(sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.GUID)))
 
             ' Does the entry exist on CallDialRateZoneAssoc
@@ -812,7 +812,7 @@ Public Class UCE_CallDialRateZoneAssoc
 
               ' Missing Association
               myCmdRepair.UpdateCallDialRateZoneAssoc.CallPricingGroupGUID = GroupGuid
-              ' The dial code's CallPricingGroupGUID column is stored as the link's
+              ' The dial code's DialCodesGroupGUID column is stored as the link's
               ' DialCodeGroupGUID. This is the same pairing the delete step checks through
               ' FindDialCodeGroup.
               myCmdRepair.UpdateCallDialRateZoneAssoc.DialCodeGroupGUID = CallPricingGroupGuid

@@ -198,7 +198,7 @@ Public Class UCE_CustomActions
                     drCallDialRateZoneAssoc = dtCallDialRateZoneAssoc.NewRow
                     drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID)) = nextCallPricingGroupGuid
                     drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID)) = thisDialCodeGUID
-                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID)) = thisZoneGUID
+                    drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID)) = thisZoneGUID
                     dtCallDialRateZoneAssoc.Rows.Add(drCallDialRateZoneAssoc)
                 Next
             Loop
@@ -238,7 +238,7 @@ Public Class UCE_CustomActions
                 drCallDialRateZoneAssoc = dtCallDialRateZoneAssoc.NewRow
                 drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID)) = thisCallPricingGroupGuid
                 drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID)) = thisZoneGuid
-                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID)) = thisDialCodeGuid
+                drCallDialRateZoneAssoc(schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID)) = thisDialCodeGuid
                 dtCallDialRateZoneAssoc.Rows.Add(drCallDialRateZoneAssoc)
             Next
 
@@ -1487,7 +1487,7 @@ Public Class UCE_CustomActions
                     .AddRawSQLText(" WHERE ")
                     .AddSQLExpression(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypesGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypeGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
@@ -1972,7 +1972,7 @@ Public Class UCE_CustomActions
                     .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     .AddRawSQLText(" AND (")
-                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID), "=", Guid.Empty, DbType.Guid)
+                    .AddSQLExpression(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID), "=", Guid.Empty, DbType.Guid)
                     .AddRawSQLText(" )")
                     m_dbCmd = .BuildDbCommand
                 End With
@@ -2186,36 +2186,36 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_CallTypePricing")
-                    .AddRawSQLText("(" & m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypesGUID, False) & ",")
+                    .AddRawSQLText("(" & m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallTypeGUID, False) & ",")
                     .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.FirstCost, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.OtherCost, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.GraceTime, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.First_Period, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.First_Cost, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Other_Period, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Other_Cost, False) & ",")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Grace_Time, False) & ",")
                     .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Adjustment, False) & ",")
                     .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling, False) & ")")
+                    .AddRawSQLText(m_schCallTypePricing.Fn(Common.Schema.UCE_CallTypePricing.Fields.Use_Zone_Billing, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.CallTypesGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.CallTypeGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
                     .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.CallPricingGroupGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod.ToString, 0, DbType.Int32)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.First_Period.ToString, 0, DbType.Int32)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstCost.ToString, 0.0, DbType.Single)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.First_Cost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod.ToString, 0, DbType.Int32)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Other_Period.ToString, 0, DbType.Int32)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherCost.ToString, 0.0, DbType.Single)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Other_Cost.ToString, 0.0, DbType.Single)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.GraceTime.ToString, 0, DbType.Byte)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Grace_Time.ToString, 0, DbType.Byte)
                     .AddRawSQLText(",")
                     .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Adjustment.ToString, 0, DbType.Byte)
                     .AddRawSQLText(",")
                     .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString, DBNull.Value, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling.ToString, False, DbType.Boolean)
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Use_Zone_Billing.ToString, False, DbType.Boolean)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
@@ -3005,7 +3005,7 @@ Public Class UCE_CustomActions
                     .AddRawSQLText("INSERT INTO UCE_CallDialRateZoneAssoc")
                     .AddRawSQLText("(" & m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.CallPricingGroupGUID, False) & ",")
                     .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID, False) & ",")
-                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID, False) & ",")
+                    .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID, False) & ",")
                     .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID, False) & ",")
                     .AddRawSQLText(m_schCallDialRateZoneAssoc.Fn(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.ZoneGroupsGUID, False) & ")")
                     .AddRawSQLText(" VALUES (")
@@ -3013,7 +3013,7 @@ Public Class UCE_CustomActions
                     .AddRawSQLText(",")
                     .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
-                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGUID.ToString, Guid.Empty, DbType.Guid)
+                    .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID.ToString, Guid.Empty, DbType.Guid)
                     .AddRawSQLText(",")
                     .AddSQLParameter(Common.Schema.UCE_CallDialRateZoneAssoc.Fields.RateGroupsGUID.ToString, DBNull.Value, DbType.Guid)
                     .AddRawSQLText(",")
@@ -3135,22 +3135,22 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("UPDATE UCE_CallTypePricing SET ")
-                    .AddRawSQLText(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod.ToString & "=")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstPeriod.ToString, 0, DbType.Int32)
-                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.FirstCost.ToString & "=")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.FirstCost.ToString, 0.0, DbType.Single)
-                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod.ToString & "=")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherPeriod.ToString, 0, DbType.Int32)
-                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.OtherCost.ToString & "=")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.OtherCost.ToString, 0.0, DbType.Single)
-                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.GraceTime.ToString & "=")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.GraceTime.ToString, 0, DbType.Byte)
+                    .AddRawSQLText(Common.Schema.UCE_CallTypePricing.Fields.First_Period.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.First_Period.ToString, 0, DbType.Int32)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.First_Cost.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.First_Cost.ToString, 0.0, DbType.Single)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.Other_Period.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Other_Period.ToString, 0, DbType.Int32)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.Other_Cost.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Other_Cost.ToString, 0.0, DbType.Single)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.Grace_Time.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Grace_Time.ToString, 0, DbType.Byte)
                     .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.Adjustment.ToString & "=")
                     .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Adjustment.ToString, 0, DbType.Byte)
                     .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString & "=")
                     .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.DialCodesGroupGUID.ToString, DBNull.Value, DbType.Guid)
-                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling.ToString & "=")
-                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.UseZoneBilling.ToString, False, DbType.Boolean)
+                    .AddRawSQLText("," & Common.Schema.UCE_CallTypePricing.Fields.Use_Zone_Billing.ToString & "=")
+                    .AddSQLParameter(Common.Schema.UCE_CallTypePricing.Fields.Use_Zone_Billing.ToString, False, DbType.Boolean)
                     .AddRawSQLText(" WHERE ")
                     .AddSQLExpression("GUID", "=", Guid.Empty, DbType.Guid)
                     m_dbCmd = .BuildDbCommand()

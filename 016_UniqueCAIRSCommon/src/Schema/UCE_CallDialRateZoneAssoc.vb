@@ -137,7 +137,6 @@ Partial Public Class UCE_CallDialRateZoneAssoc
         DialCodeGUID
         RateGroupsGUID
         ZoneGroupsGUID
-        DialCodesGUID
     End Enum
 End Class
 

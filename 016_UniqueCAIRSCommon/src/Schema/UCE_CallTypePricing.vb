@@ -177,7 +177,6 @@ Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataD
         Adjustment
         DialCodesGroupGUID
         Use_Zone_Billing
-        FkCallTypeGuid
         StdAnswerDuration
         StdUnanswerDuration
         StdUnansweredPrice
@@ -185,16 +184,6 @@ Partial Public Class UCE_CallTypePricing : Implements Unique.Utilities.IClsDataD
         PricePer
         Calile
         IsAutoInsert
-        callTypePricingGUID
-        DialCodesGUID
-        UseDistanceRates
-        CallTypesGUID
-        FirstPeriod
-        FirstCost
-        OtherPeriod
-        OtherCost
-        GraceTime
-        UseZoneBilling
     End Enum
 End Class
 End Namespace

@@ -167,7 +167,6 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         TYPE
         CallType
         TypeofService
-        Call_Record_Type
         Pricing
         CallTypeAutoBill
         _Customer_Visibility

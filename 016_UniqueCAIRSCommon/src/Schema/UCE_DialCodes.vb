@@ -159,9 +159,6 @@ Partial Public Class UCE_DialCodes
         State
         Abbv
         City
-        DialCodesGUID
-        Prefix
-        DialCodeGUID
         ExtCode
         ExchangeRateGUID
         RateID

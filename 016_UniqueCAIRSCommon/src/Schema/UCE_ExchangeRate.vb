@@ -148,9 +148,6 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
         Conversion_Rate
         CurrencyCode
         ExchangeRateTypeID
-        Rate_Value
-        Base_Call_Pricing_Group
-        Effective_Date
         EffectiveFromDate
         DialCodesGroupGUID
         DateCreated
