@@ -43,7 +43,7 @@ Public Class FrmTCOSeesControlNumsMenu
         imlst.TransparentColor = Color.Transparent
         hlpr.ImageList = imlst
         hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.TollTicketControlNumbersTCO.Fields.Control_Number))
-        hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.TollTicketControlNumbersTCO.Fields.TCO_Name))
+        hlpr.ViewList.Add(m_actions.DisplayList.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.TollTicketControlNumbersTCO.Fields.TCO))
         ' Matched by ViewGroupRelatedColumn to turn on user-chosen grouping. The other two entries
         ' are field names.
         hlpr.ViewList.Add(mc_CustomView)

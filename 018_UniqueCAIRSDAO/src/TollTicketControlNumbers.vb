@@ -158,10 +158,10 @@ Public Class TollTicketControlNumbers
 				group_level1.AddItemToSearch(item)
 			Next
 
-		ElseIf p_modelState.HashTable.Contains(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.ControlNumber)) Then
+		ElseIf p_modelState.HashTable.Contains(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.Control_Number)) Then
 			' I do not remember what do we have to much that this ControlNumber so ListOfSomeType does not work 
-			Dim returnValue As String = CType(p_modelState.HashTable(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.ControlNumber)), String)
-			item = New Utilities.Search.Item(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.ControlNumber), "=", returnValue, DbType.String)
+			Dim returnValue As String = CType(p_modelState.HashTable(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.Control_Number)), String)
+			item = New Utilities.Search.Item(tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.Control_Number), "=", returnValue, DbType.String)
 			group_level1.AddItemToSearch(item)
 
 		Else
@@ -182,7 +182,7 @@ Public Class TollTicketControlNumbers
 
 
 		Dim ds As New DataSet
-		Dim dt As DataTable = Me.DoSelectWithoutDisplay(tblView.ViewName, group_level2, True, " ORDER BY " & tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.ControlNumber), , , , False)
+		Dim dt As DataTable = Me.DoSelectWithoutDisplay(tblView.ViewName, group_level2, True, " ORDER BY " & tblView.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.Control_Number), , , , False)
 
 		ds.Tables.Add(dt)
 

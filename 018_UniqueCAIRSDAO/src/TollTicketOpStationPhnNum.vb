@@ -58,8 +58,8 @@ Public Class TollTicketOpStationPhnNum
     Dim sName As String
 
     For Each datRow As DataRow In datOpStationPhnNum.Rows
-      sName = Utilities.Numbers.MakePhoneNumberWithoutAnythingButNumbers(datRow(datPhone.Fn(Schema.TollTicketOpStationPhnNum.Fields.PhoneNumber)).ToString())
-      datRow(datPhone.Fn(Schema.TollTicketOpStationPhnNum.Fields.PhoneNumber)) = sName
+      sName = Utilities.Numbers.MakePhoneNumberWithoutAnythingButNumbers(datRow(datPhone.Fn(Schema.TollTicketOpStationPhnNum.Fields.Phone_Number)).ToString())
+      datRow(datPhone.Fn(Schema.TollTicketOpStationPhnNum.Fields.Phone_Number)) = sName
     Next
     Return datDS
   End Function

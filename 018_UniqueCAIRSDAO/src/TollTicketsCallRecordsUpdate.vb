@@ -490,19 +490,19 @@ Public Class TollTicketsCallRecordsUpdate
         strOperText = Left(strOperText, 15)
         ' The original operator station number must be read before TelephoneNumber is overwritten
         ' below, because the label lookup searches by that original number.
-        telephoneNumber = callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.TelephoneNumber, False))
-        CallRecordGuid = GuidHelper.ObjectToGuid(callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.PKID, False)))
+        telephoneNumber = callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.Extension, False))
+        CallRecordGuid = GuidHelper.ObjectToGuid(callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.GUID, False)))
 
         ' These two also read the detail row by position: BACGUID is column 7 and OrgGUID is
         ' column 8. When a conference path left them DBNull, DBNull is copied onto the call
         ' record.
         callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.BACGUID, False)) = drCommonDataRow(DetailRecord.BACGUID)
-        callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.OrganizationGUID, False)) = drCommonDataRow(DetailRecord.OrgGUID)
+        callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.OrgGUID, False)) = drCommonDataRow(DetailRecord.OrgGUID)
         ' The lookup also stores this call record GUID on the operator station row and saves it at
         ' once, before the caller saves the call record. When no operator station row matches the
         ' number, the label is an empty string and the telephone number is cleared. The result is
         ' cut to 16 characters.
-        callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.TelephoneNumber, False)) = Left(UpdateTollTicketOperatorStationPhoneNumberWithCallRecordGUID(telephoneNumber, CallRecordGuid), 16)
+        callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.Extension, False)) = Left(UpdateTollTicketOperatorStationPhoneNumberWithCallRecordGUID(telephoneNumber, CallRecordGuid), 16)
         callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.ConvertedUsing, False)) = strOperText
 
         callRecordRow(objCallRecord.Fn(Schema.CallRecord.Fields.Bill, False)) = True
@@ -565,10 +565,10 @@ Public Class TollTicketsCallRecordsUpdate
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.FROM)
         DAOCmdBuilder.AddRawSQLText(objCR.TableName)
         DAOCmdBuilder.AddWhereClause()
-        DAOCmdBuilder.AddRawSQLText(objCR.Fn(Schema.CallRecord.Fields.TelephoneNumber, False))
+        DAOCmdBuilder.AddRawSQLText(objCR.Fn(Schema.CallRecord.Fields.Extension, False))
         DAOCmdBuilder.AddRawSQLText(" IN (")
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.SELECT)
-        DAOCmdBuilder.AddRawSQLText(objTTOSPN.Fn(Schema.TollTicketOpStationPhnNum.Fields.OperatorStationNumber, False))
+        DAOCmdBuilder.AddRawSQLText(objTTOSPN.Fn(Schema.TollTicketOpStationPhnNum.Fields.Phone_Number, False))
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.FROM)
         DAOCmdBuilder.AddRawSQLText(objTTOSPN.TableName)
         DAOCmdBuilder.AddRawSQLText(")")
@@ -577,7 +577,7 @@ Public Class TollTicketsCallRecordsUpdate
         ' one of the operator station numbers. After UpdateSingleCallRecord replaces
         ' TelephoneNumber with a label, that call record matches again only if the label is itself
         ' listed as an operator station number.
-        DAOCmdBuilder.AddSQLExpression(objCR.Fn(Schema.CallRecord.Fields.Chosen, False), "=", OpNewTN, DbType.String)
+        DAOCmdBuilder.AddSQLExpression(objCR.Fn(Schema.CallRecord.Fields.Called_Number, False), "=", OpNewTN, DbType.String)
         DAOCmdBuilder.AddAndClause()
         DAOCmdBuilder.AddRawSQLText("(")
         'insert the time comparison section that has been dynamically created in SQL bracketed with parentheses
@@ -924,7 +924,7 @@ Public Class TollTicketsCallRecordsUpdate
 
     Private Function UpdateTollTicketOperatorStationPhoneNumberWithCallRecordGUID(ByVal Extension As String, ByVal CallRecordGUID As Guid) As String
         Dim objTTOpStationPhnNumber As New Schema.TollTicketOpStationPhnNum
-        Dim item As New Search.Item(objTTOpStationPhnNumber.Fn(Schema.TollTicketOpStationPhnNum.Fields.OperatorStationNumber, False), "=", Extension, DbType.String, "", Search.SimpleSqlFunctionType.None)
+        Dim item As New Search.Item(objTTOpStationPhnNumber.Fn(Schema.TollTicketOpStationPhnNum.Fields.Phone_Number, False), "=", Extension, DbType.String, "", Search.SimpleSqlFunctionType.None)
         Dim dtCallRecord As DataTable = DoSelectWithoutDisplay(objTTOpStationPhnNumber.TableName, item, True, Nothing, 0, "*", Nothing, False)
         If dtCallRecord.Rows.Count > 0 Then
             ' Each newly matched call record overwrites this column, so the row holds only the
@@ -932,7 +932,7 @@ Public Class TollTicketsCallRecordsUpdate
             dtCallRecord.Rows(0)(objTTOpStationPhnNumber.Fn(Schema.TollTicketOpStationPhnNum.Fields.CallRecordGUID, False)) = CallRecordGUID
             DoUpdateWithoutDisplay(dtCallRecord, Nothing)
             ' A DBNull LabelNumber cannot be converted to String and throws.
-            Return dtCallRecord.Rows(0)(objTTOpStationPhnNumber.Fn(Schema.TollTicketOpStationPhnNum.Fields.LabelNumber, False))
+            Return dtCallRecord.Rows(0)(objTTOpStationPhnNumber.Fn(Schema.TollTicketOpStationPhnNum.Fields.Station, False))
         Else
             Return String.Empty
         End If

@@ -488,11 +488,8 @@ Partial Public Class CallRecord
         CallChargeOrigin
         BilledDialledNumber
         UTCDateTime
-        TelephoneNumber
-        PKID
         ConvertedUsing
         Bill
-        Chosen
         CallCost
         OriginalVendorMediaImportFileGUID
         CallTypeRef

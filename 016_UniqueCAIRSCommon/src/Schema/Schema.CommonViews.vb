@@ -546,7 +546,6 @@ Partial Public Class View
             Closing_Date_Time
             Toll_Ticket_Number
             Toll_Ticket_Comment
-            TCO_Name
             Component
         End Enum
     End Class

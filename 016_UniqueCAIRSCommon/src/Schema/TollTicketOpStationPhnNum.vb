@@ -133,10 +133,6 @@ Partial Public Class TollTicketOpStationPhnNum
         Phone_Number
         Station
         CallRecordGUID
-        OperatorStationNumber
-        LabelNumber
-        PhoneNumber
-        PhoneNumberIN
     End Enum
 End Class
 End Namespace

@@ -601,7 +601,6 @@ Namespace Schema
                 Status
                 TCOGuid
                 Date_Stamp_For_Delete_In_13_Months
-                ControlNumber
             End Enum
         End Class
 

@@ -111,7 +111,7 @@ Namespace TollTickets
         Function GetControlNumberRecord(ControlNumber As String) As DataRow
             Dim schControlNumberStatus As New Schema.View.TollTicketControlNumbersStatus
             Dim gcTCNS As New CoreBase.Root.GeneralCommandBase("TollTicketControlNumbers.LIST.ListOfControlNumbersOfVariousTypes", "Get just one record from the Control Numbers table")
-            gcTCNS.ModelState.HashTable(schControlNumberStatus.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.ControlNumber)) = ControlNumber
+            gcTCNS.ModelState.HashTable(schControlNumberStatus.Fn(Schema.View.TollTicketControlNumbersStatus.Fields.Control_Number)) = ControlNumber
             Try
                 gcTCNS.PerformActionNow()
             Catch ex As Exception

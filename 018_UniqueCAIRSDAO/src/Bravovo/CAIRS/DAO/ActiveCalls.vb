@@ -458,7 +458,7 @@ Namespace Global.Unique.CAIRS.DAO
         .AddRawSQLText(" AND ")
         .AddRawSQLText(rCallRecord.Fn(Schema.CallRecord.Fields.RecordType))
         .AddRawSQLText(" NOT IN (SELECT ")
-        .AddRawSQLText(rPhoneRecord.Fn(Schema.TollTicketOpStationPhnNum.Fields.PhoneNumberIN))
+        .AddRawSQLText(rPhoneRecord.Fn(Schema.TollTicketOpStationPhnNum.Fields.Phone_Number))
         .AddRawSQLText(" FROM ")
         .AddRawSQLText(rPhoneRecord.TableName)
         .AddRawSQLText(")")
