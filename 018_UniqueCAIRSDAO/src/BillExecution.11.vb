@@ -68,10 +68,10 @@ Friend Partial Class BillExecution
             sqlBuilder.AddRawSQLText(schCallSummary.FieldDef.FnTotalMinutes)
             sqlBuilder.AddRawSQLText(")")
             sqlBuilder.AddRawSQLText(" SELECT ")
-            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID))
+            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID))
             If schCallSummary.FieldDef.HasDirectoryNumberField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.DirectoryNumber))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Extension))
             End If
             If schCallSummary.FieldDef.HasSiteGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
@@ -87,7 +87,7 @@ Friend Partial Class BillExecution
             End If
             If schCallSummary.FieldDef.HasCallTypeField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Call_Type))
             End If
             sqlBuilder.AddCommaToSQLText()
 
@@ -97,10 +97,10 @@ Friend Partial Class BillExecution
             If specialCallTypes.LstMissionFunded.Count = 0 Then
                 If specialCallTypes.LstDoNotBill.Count = 0 Then
                     sqlBuilder.AddRawSQLText("SUM(")
-                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
+                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Cost))
                     sqlBuilder.AddRawSQLText(")")
                 Else
-                    Dim callType As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType)
+                    Dim callType As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.Call_Type)
 
                     sqlBuilder.AddRawSQLText("SUM(")
                     sqlBuilder.AddRawSQLText("CASE")
@@ -110,7 +110,7 @@ Friend Partial Class BillExecution
                         sqlBuilder.AddRawSQLText(" THEN 0 ")
                     Next
                     sqlBuilder.AddRawSQLText(" ELSE ")
-                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
+                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Cost))
                     sqlBuilder.AddRawSQLText(" END")
                     sqlBuilder.AddRawSQLText(")")
                 End If
@@ -118,8 +118,8 @@ Friend Partial Class BillExecution
                 sqlBuilder.AddCommaToSQLText()
                 sqlBuilder.AddRawSQLText("0")
             Else
-                Dim callType2 As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType)
-                Dim callType3 As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType)
+                Dim callType2 As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.Call_Type)
+                Dim callType3 As String = schCallRecord.Fn(Common.Schema.CallRecord.Fields.Call_Type)
 
                 sqlBuilder.AddRawSQLText("SUM(")
                 sqlBuilder.AddRawSQLText("CASE")
@@ -134,7 +134,7 @@ Friend Partial Class BillExecution
                     sqlBuilder.AddRawSQLText(" THEN 0 ")
                 Next
                 sqlBuilder.AddRawSQLText(" ELSE ")
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Cost))
                 sqlBuilder.AddRawSQLText(" END")
                 sqlBuilder.AddRawSQLText(")")
 
@@ -147,7 +147,7 @@ Friend Partial Class BillExecution
                     sqlBuilder.AddRawSQLText(" WHEN ")
                     sqlBuilder.AddSQLExpression(callType2, "=", missionCallType, DbType.String)
                     sqlBuilder.AddRawSQLText(" THEN ")
-                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallCost))
+                    sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Cost))
                 Next
                 For Each dontCallType In specialCallTypes.LstDoNotBill
                     sqlBuilder.AddRawSQLText(" WHEN ")
@@ -167,14 +167,14 @@ Friend Partial Class BillExecution
 
             sqlBuilder.AddCommaToSQLText()
             sqlBuilder.AddRawSQLText("SUM(")
-            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallDurationMinutes))
+            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Minutes))
             sqlBuilder.AddRawSQLText(")")
 
             sqlBuilder.AddRawSQLText(" FROM ")
             ' The join is only added when grouping by type of service, since that column comes
             ' from the call types table.
             If schCallSummary.FieldDef.HasTypeOfServiceGUIDField Then
-                sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCallRecord.TableName, schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType, False), scHCallTypes.TableName, scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type, False), True, Nothing))
+                sqlBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schCallRecord.TableName, schCallRecord.Fn(Common.Schema.CallRecord.Fields.Call_Type, False), scHCallTypes.TableName, scHCallTypes.Fn(Common.Schema.UCE_CallTypes.Fields.Call_Type, False), True, Nothing))
             Else
                 sqlBuilder.AddRawSQLText(schCallRecord.TableName)
             End If
@@ -182,13 +182,13 @@ Friend Partial Class BillExecution
             sqlBuilder.AddRawSQLText(" WHERE ")
             ' Only calls already stamped with this bill's GUID are summarised, so this must
             ' run after the calls have been assigned.
-            sqlBuilder.AddSQLExpression(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID), "=", newBillRecord.Guid, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID), "=", newBillRecord.Guid, DbType.Guid)
 
             sqlBuilder.AddRawSQLText(" GROUP BY ")
-            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID))
+            sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID))
             If schCallSummary.FieldDef.HasDirectoryNumberField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.DirectoryNumber))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Extension))
             End If
             If schCallSummary.FieldDef.HasSiteGUIDField Then
                 sqlBuilder.AddCommaToSQLText()
@@ -204,7 +204,7 @@ Friend Partial Class BillExecution
             End If
             If schCallSummary.FieldDef.HasCallTypeField Then
                 sqlBuilder.AddCommaToSQLText()
-                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.CallType))
+                sqlBuilder.AddRawSQLText(schCallRecord.Fn(Common.Schema.CallRecord.Fields.Call_Type))
             End If
 
             Using cmd As Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
@@ -240,7 +240,7 @@ Friend Partial Class BillExecution
             sqlBuilder.AddUpdateClause()
             sqlBuilder.AddRawSQLText(call_.TableName)
             sqlBuilder.AddRawSQLText(" SET ")
-            sqlBuilder.AddSQLExpression(call_.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, False), "=", newBillRecord.Guid, DbType.Guid)
+            sqlBuilder.AddSQLExpression(call_.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID, False), "=", newBillRecord.Guid, DbType.Guid)
 
             sqlBuilder.AddWhereClause()
             ExecuteBill_CallRecords_AddUnbilledCallsSearch(newBillRecord, call_, sqlBuilder)
@@ -269,22 +269,22 @@ Friend Partial Class BillExecution
             ' clause ends in AND, so it must come before the account test.
             If Not allowPriorFiscalYearUnbilledCharges Then
                 If newBillRecord.AccountType = Common.Schema.BillingAccount.Account_Type.OFFICIAL Then
-                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallStartDateTime, False), ">=", CType(newBillRecord.FiscalYearRange, IDateRange).StartDate, DbType.DateTime)
+                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Call_Date, False), ">=", CType(newBillRecord.FiscalYearRange, IDateRange).StartDate, DbType.DateTime)
                     sqlBuilder.AddRawSQLText(" AND ")
                 End If
             End If
-            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingAccountGUID, False), "=", newBillRecord.BillingAccountGUID, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BACGUID, False), "=", newBillRecord.BillingAccountGUID, DbType.Guid)
 
             sqlBuilder.AddRawSQLText(" AND ")
             ' Extends BillToDate to the last whole second of that day; with BillToDate at
             ' midnight the cutoff is 23:59:59 the same day, and <= takes every call up to it.
             Dim endDateTime As Date = newBillRecord.BillToDate.AddDays(1).AddSeconds(-1)
-            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallStartDateTime, False), "<=", endDateTime, DbType.DateTime)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Call_Date, False), "<=", endDateTime, DbType.DateTime)
 
             sqlBuilder.AddRawSQLText(" AND ")
             ' Only calls with no BillingExecutionGUID match, so a call already on a bill is
             ' never moved to another and a repeated run picks up only new calls.
-            sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, True), " IS ")
+            sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID, True), " IS ")
         End Sub
 
         Private Function ExecuteBill_CallRecords_GetTotalCost(newBillRecord As BillHistoryRecord, isAccountFunded As Boolean, isTypeFunded As Boolean, specialCallTypes As CallTypeSpecialBillingInfo) As Decimal
@@ -299,7 +299,7 @@ Friend Partial Class BillExecution
             Dim schCall As New Common.Schema.CallRecord
 
             Dim selectFields = New List(Of DAODataCommand.ISelectField)
-            selectFields.Add(DAODataCommand.SelectField.CreateMatching(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, False), SQLAggregateFunction.SUM))
+            selectFields.Add(DAODataCommand.SelectField.CreateMatching(schCall.Fn(Common.Schema.CallRecord.Fields.Cost, False), SQLAggregateFunction.SUM))
             Dim sqlBuilder = db.CreateCommandBuilder()
             sqlBuilder.AddSelectFromTableWithFieldList(selectFields, schCall.TableName, False)
 
@@ -309,7 +309,7 @@ Friend Partial Class BillExecution
             If ForBalanceOnly Then
                 ExecuteBill_CallRecords_AddUnbilledCallsSearch(newBillRecord, schCall, sqlBuilder)
             Else
-                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, False), "=", newBillRecord.Guid, DbType.Guid)
+                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID, False), "=", newBillRecord.Guid, DbType.Guid)
             End If
             AddSpecialCallTypeSearchIfNeeded(sqlBuilder, isAccountFunded, isTypeFunded, specialCallTypes, schCall)
 
@@ -345,7 +345,7 @@ Friend Partial Class BillExecution
                     sqlBuilder.AddRawSQLText(" 0 ")
                 Else
                     sqlBuilder.AddRawSQLText("SUM(")
-                    sqlBuilder.AddRawSQLText(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, False))
+                    sqlBuilder.AddRawSQLText(schCall.Fn(Common.Schema.CallRecord.Fields.Cost, False))
                     sqlBuilder.AddRawSQLText(")")
                 End If
                 sqlBuilder.AddRawSQLText(" FROM ")
@@ -354,14 +354,14 @@ Friend Partial Class BillExecution
                 sqlBuilder.AddRawSQLText("UPDATE ")
                 sqlBuilder.AddRawSQLText(schCall.TableName)
                 sqlBuilder.AddRawSQLText(" SET ")
-                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, False), "=", billingExecutionGUID, DbType.Guid)
+                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID, False), "=", billingExecutionGUID, DbType.Guid)
             End If
             sqlBuilder.AddRawSQLText(" WHERE ")
-            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingAccountGUID, False), "=", billingAccountGUID, DbType.Guid)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BACGUID, False), "=", billingAccountGUID, DbType.Guid)
             sqlBuilder.AddRawSQLText(" AND ")
-            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallStartDateTime, False), "<", endDateTime, DbType.DateTime)
+            sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Call_Date, False), "<", endDateTime, DbType.DateTime)
             sqlBuilder.AddRawSQLText(" AND ")
-            sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingExecutionGUID, True), " IS ")
+            sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.BillingRunGUID, True), " IS ")
             AddSpecialCallTypeSearchIfNeeded(sqlBuilder, isAccountFunded, isTypeFunded, specialCallTypes, schCall)
 
             If ForBalanceOnly Then
@@ -369,7 +369,7 @@ Friend Partial Class BillExecution
                 sqlBuilder.AddRawSQLText(" AND ")
                 ' Calls without a cost are left out of the balance sum; this test is added
                 ' only for the SELECT, after the type filters.
-                sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallCost, True), " IS NOT ")
+                sqlBuilder.AddSQLNullExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Cost, True), " IS NOT ")
                 Dim selectCmd As Data.Common.DbCommand = sqlBuilder.BuildDbCommand(True)
                 newBillRecord.AddNonMissionFundedCallCharge(ConvHelper.TryDecimal(db.ExecutionManager.ExecuteScalar(selectCmd), 0D))
                 Return 0
@@ -412,7 +412,7 @@ Friend Partial Class BillExecution
             ' while this list is non-empty such calls are excluded too.
             For Each callType In specialCallTypes.LstDoNotBill
                 sqlBuilder.AddAndClause()
-                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallType, False), " <> ", callType, DbType.String)
+                sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Call_Type, False), " <> ", callType, DbType.String)
             Next
         End Sub
 
@@ -434,20 +434,20 @@ Friend Partial Class BillExecution
                     Dim finishedFirstOne As Boolean = False
                     For Each callType In specialCallTypes.LstMissionFunded
                         If finishedFirstOne Then sqlBuilder.AddOrClause()
-                        sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallType, False), "=", callType, DbType.String)
+                        sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Call_Type, False), "=", callType, DbType.String)
                         finishedFirstOne = True
                     Next
                 Else
                     ' With no funded types listed, the parentheses still need a condition, so
-                    ' a CallRecordGUID IS NULL test stands in; the funded part then matches
-                    ' only calls whose CallRecordGUID is NULL.
-                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallRecordGUID, False), " IS ", DBNull.Value, DbType.Guid)
+                    ' a GUID IS NULL test stands in; the funded part then matches
+                    ' only calls whose GUID is NULL.
+                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.GUID, False), " IS ", DBNull.Value, DbType.Guid)
                 End If
                 sqlBuilder.AddRawSQLText(")")
             Else
                 For Each callType In specialCallTypes.LstMissionFunded
                     sqlBuilder.AddAndClause()
-                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.CallType, False), "<>", callType, DbType.String)
+                    sqlBuilder.AddSQLExpression(schCall.Fn(Common.Schema.CallRecord.Fields.Call_Type, False), "<>", callType, DbType.String)
                 Next
             End If
         End Sub

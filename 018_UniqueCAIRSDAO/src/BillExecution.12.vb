@@ -71,13 +71,13 @@ Partial Class BillExecution
                     .AddRawSQLText(tblCallRecord.TableName)
 
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryRecordGUID), "=", histGuid)
+                    .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryGUID), "=", histGuid)
 
                     .AddRawSQLText(" AND ")
                     ' Only rows that carry a reimbursable value are counted.
                     .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable), " IS NOT ", DBNull.Value)
 
-                    callRecordFNDurb = tblCallRecord.Fn(Schema.CallRecord.Fields.CallType, True)
+                    callRecordFNDurb = tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Type, True)
                 Else
                     If isAccountFunded AndAlso isTypeFunded Then
                         'Mission Funded
@@ -115,7 +115,7 @@ Partial Class BillExecution
                     ' has entries.
                     .AddRawSQLText(" AND ")
                     If callTableViewName = Schema.CallRecord.TblName Then
-                        .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), " <> ", calltype)
+                        .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Type), " <> ", calltype)
                     Else
                         .AddSQLExpression(tblCallRecordList.Fn(View.CallRecordList.Fields.Call_Type), " <> ", calltype)
                     End If
@@ -151,7 +151,7 @@ Partial Class BillExecution
                     If calltypeaddedonce Then
                         sqlBuilder.AddRawSQLText(" OR ")
                     End If
-                    sqlBuilder.AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.CallType), "=", calltype)
+                    sqlBuilder.AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Type), "=", calltype)
                     calltypeaddedonce = True
                 Next
                 sqlBuilder.AddRawSQLText(")")
@@ -241,7 +241,7 @@ Partial Class BillExecution
                 .AddSelectClause()
                 .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.ChargeSummaryGUID))
                 .AddCommaToSQLText()
-                .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryRecordGUID))
+                .AddRawSQLText(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryGUID))
 
                 ' INSERT...SELECT maps columns by position, so the SELECT order must match the
                 ' column list above. ChargeSummaryGUID fills BilledAssignmentGUID and
@@ -264,7 +264,7 @@ Partial Class BillExecution
                 .AddFromClause()
                 .AddRawSQLText(tblCallRecord.TableName)
                 .AddWhereClause()
-                .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryRecordGUID), "=", newBillRecord.Guid)
+                .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.BilledHistoryGUID), "=", newBillRecord.Guid)
 
                 'Look for Special Call Types
                 AddSpecialCallTypeSearchIfNeeded(cb, newBillRecord.IsAccountMissionFunded, forMissionFunded, specialCallTypes, tblCallRecord)

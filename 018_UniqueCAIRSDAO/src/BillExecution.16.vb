@@ -297,7 +297,7 @@ Partial Friend Class BillExecution
 
             'CallRecord Schema and Table
             Dim schCR As New CAIRS.Common.Schema.CallRecord
-            Dim strCallTypeField As String = schCR.Fn(CAIRS.Common.Schema.CallRecord.Fields.CallType)
+            Dim strCallTypeField As String = schCR.Fn(CAIRS.Common.Schema.CallRecord.Fields.Call_Type)
             Dim strTotalCallChargeField As String = schCR.Fn(CAIRS.Common.Schema.CallRecord.Fields.TotalCallCharge)
             Dim strChargeTypeField As String = schCR.Fn(CAIRS.Common.Schema.CallRecord.Fields.ChargeType)
             Dim tblName As String = schCR.TableName

@@ -480,7 +480,6 @@ Partial Public Class CallRecord
         CallType
         Foreign_Currency_Cost
         Reimbursable
-        BilledHistoryRecordGUID
         ChargeSummaryGUID
         TotalCallCharge
         ChargeType
@@ -490,14 +489,8 @@ Partial Public Class CallRecord
         UTCDateTime
         ConvertedUsing
         Bill
-        CallCost
         OriginalVendorMediaImportFileGUID
         CallTypeRef
-        BillingExecutionGUID
-        DirectoryNumber
-        CallDurationMinutes
-        CallStartDateTime
-        CallRecordGUID
         UseDateTime
         EndTime
         ChargeableDuration

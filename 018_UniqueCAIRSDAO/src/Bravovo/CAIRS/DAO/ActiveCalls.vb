@@ -451,7 +451,7 @@ Namespace Global.Unique.CAIRS.DAO
         .AddRawSQLText("=NULL")
 
         .AddRawSQLText(" WHERE ")
-        .AddSQLExpression(rCallRecord.Fn(Schema.CallRecord.Fields.CallRecordGUID), "=", Guid.Empty, DbType.Guid)
+        .AddSQLExpression(rCallRecord.Fn(Schema.CallRecord.Fields.GUID), "=", Guid.Empty, DbType.Guid)
 
         ' A row matching the GUID is cleared only when its RecordType is absent from the toll
         ' ticket phone-number list. Otherwise its tags are left as they are.
@@ -504,7 +504,7 @@ Namespace Global.Unique.CAIRS.DAO
               'if Billed Then skip the records for update
               If Not CBool(dr.Item(schemaCallRecordList.Fn(Schema.View.CallRecordList.Fields.IsBilled))) Then
 
-                searchGroup.AddItemToSearch(New Search.Item(schemaCallRecord.Fn(Schema.CallRecord.Fields.CallRecordGUID), "=", dr.Item(schemaCallRecordList.Fn(View.CallRecordList.Fields.CallRecordGUID)), DbType.Guid, "", Search.SimpleSqlFunctionType.NONE))
+                searchGroup.AddItemToSearch(New Search.Item(schemaCallRecord.Fn(Schema.CallRecord.Fields.GUID), "=", dr.Item(schemaCallRecordList.Fn(View.CallRecordList.Fields.CallRecordGUID)), DbType.Guid, "", Search.SimpleSqlFunctionType.NONE))
                 batchCount += 1
 
                 ' Each UPDATE carries at most 10,000 GUID filters. For example, 25,000 unbilled
