@@ -124,7 +124,7 @@ Public Class FrmArchiveRestoreMenu
         ' Zero or several selected rows open nothing.
         If GridControl1.UltraGrid.Selected.Rows.Count = 1 Then
             ' The ID cell text must parse as a Guid, or the Guid constructor throws.
-            GUID = New Guid(Me.GridControl1.UltraGrid.Selected.Rows(0).Cells(ar.Fn(ArchiveHistory.Fields.ArchiveHistoryID)).Text)
+            GUID = New Guid(Me.GridControl1.UltraGrid.Selected.Rows(0).Cells(ar.Fn(ArchiveHistory.Fields.GUID)).Text)
             Dim frmMediaImportSetting As New Frm_SettingsArchiveDetail(New Frm_SettingsArchiveDetail.CloseCallback(AddressOf Me.Callback), GUID)
             frmMediaImportSetting.Show()
         End If
@@ -136,7 +136,7 @@ Public Class FrmArchiveRestoreMenu
                 Dim GUID As Guid
                 Dim ar As New ArchiveHistory
 
-                GUID = New Guid(Me.GridControl1.UltraGrid.Selected.Rows(0).Cells(ar.Fn(ArchiveHistory.Fields.ArchiveHistoryID)).Text)
+                GUID = New Guid(Me.GridControl1.UltraGrid.Selected.Rows(0).Cells(ar.Fn(ArchiveHistory.Fields.GUID)).Text)
 
                 Me.m_modState.ActionKey = "ArchiveHistory.DELETE"
                 Me.m_modState.HashTable.Add("TemplateGUID", GUID)

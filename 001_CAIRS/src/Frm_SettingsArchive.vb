@@ -94,7 +94,7 @@ Public Class Frm_SettingsArchive
 
         If Not tempDataSet Is Nothing Then
             tempDataTable = tempDataSet.Tables(0)
-            Return CType(tempDataTable.Rows(0).Item(table.Fn(Common.Schema.ArchiveHistory.Fields.ArchiveHistGUID, False)), Guid)
+            Return CType(tempDataTable.Rows(0).Item(table.Fn(Common.Schema.ArchiveHistory.Fields.GUID, False)), Guid)
         End If
     End Function
 
@@ -243,16 +243,16 @@ Public Class Frm_SettingsArchive
             dataSet = CType(m_msArchive.HashTable("DataSet"), DataSet)
             dataTable = dataSet.Tables(0)
             With dataTable.Rows(0)
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.UserGUID, False)) = m_msArchive.HashTable("UserGUID").ToString
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.ArchiveFromDate, False)) = DateTimePickerFrom.Value.ToShortDateString()
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.ArchiveToDate, False)) = DateTimePickerTo.Value()
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.NumberOfRecordsArchived, False)) = m_NumberOfRecords
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.User_GUID, False)) = m_msArchive.HashTable("UserGUID").ToString
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.From_Date, False)) = DateTimePickerFrom.Value.ToShortDateString()
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.To_Date, False)) = DateTimePickerTo.Value()
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.Number_Of_Records, False)) = m_NumberOfRecords
                 ' True marks an archive and False marks a restore.
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.ArchiveFlag, False)) = RadioButtnArchive.Checked
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.ArchiveDate, False)) = Now()
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.Is_Archive, False)) = RadioButtnArchive.Checked
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.Archive_Date, False)) = Now()
                 .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.Deleted, False)) = False
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.CallTypes, False)) = ListCallType()
-                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.StatusFlag, False)) = "Processing.."
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.Call_Type, False)) = ListCallType()
+                .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.Status, False)) = "Processing.."
 
             End With
             Dim ms As New ModelState("ArchiveHistory.INSERT")

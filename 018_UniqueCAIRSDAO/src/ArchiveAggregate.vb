@@ -40,7 +40,7 @@ Private Shared Sub ResetIsAggregateArchive()
     Dim conn = daoHelper.DB.CreateConnection
     Dim builder As New DAOHelper.DAOCommandBuilder(daoHelper)
     Dim archiveHistory As New Unique.CAIRS.Common.Schema.ArchiveHistory
-    Dim isAggregateArchive = archiveHistory.Fn(Common.Schema.ArchiveHistory.Fields.IsAggregateArchive)
+    Dim isAggregateArchive = archiveHistory.Fn(Common.Schema.ArchiveHistory.Fields.Is_Aggregated)
 
     builder.AddRawSQLText("UPDATE " & archiveHistory.TableName & " SET ")
     builder.AddRawSQLText(isAggregateArchive & " =1 ")

@@ -31,7 +31,7 @@ Public Class CallAggregator
         Dim cnx As DbConnection = DAO.DB.CreateConnection()
         Dim builder As New DAOHelper.DAOCommandBuilder(DAO)
         Dim ArchiveHistory As New Schema.ArchiveHistory
-        Dim fld_isaggreage As String = ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.IsAggregate, False)
+        Dim fld_isaggreage As String = ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.Is_Aggregated, False)
 
         builder.AddRawSQLText("UPDATE " & ArchiveHistory.TableName & " SET ")
         builder.AddRawSQLText(fld_isaggreage & " =1 ")

@@ -365,7 +365,7 @@ Public Class CallRecord
 
         Dim schArchive As New Schema.ArchiveHistory
         Dim fldGuid As String = schArchive.Fn(Schema.ArchiveHistory.Fields.GUID)
-        Dim fldErrorMsg As String = schArchive.Fn(Schema.ArchiveHistory.Fields.ErrorMessage)
+        Dim fldErrorMsg As String = schArchive.Fn(Schema.ArchiveHistory.Fields.Error_Message)
         Dim fldStatus As String = schArchive.Fn(Schema.ArchiveHistory.Fields.Status)
 
         bldr.AddRawSQLText("UPDATE " & schArchive.TableName & " SET ")

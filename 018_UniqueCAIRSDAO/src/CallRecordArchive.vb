@@ -128,13 +128,13 @@ Public Class CallRecordArchive
         Dim builder As New DAOHelper.DAOCommandBuilder(DAO)
 
         Dim event_ArchiveHistory As New Schema.ArchiveHistory
-        Dim fld_prjguid As String = event_ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.PrjGuid, False)
-        Dim fld_stat As String = event_ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.Stat, False)
+        Dim fld_prjguid As String = event_ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.GUID, False)
+        Dim fld_stat As String = event_ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.Status, False)
 
         builder.AddRawSQLText("UPDATE " & event_ArchiveHistory.TableName & " SET ")
         builder.AddRawSQLText(fld_stat & " = '" & stat & "' ")
         builder.AddRawSQLText(" WHERE ")
-        builder.AddSQLExpression(event_ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.PrjGuid, False), "=", m_PrjGuid, DbType.Guid)
+        builder.AddSQLExpression(event_ArchiveHistory.Fn(Schema.ArchiveHistory.Fields.GUID, False), "=", m_PrjGuid, DbType.Guid)
 
         Dim dbCmd As DbCommand = builder.BuildDbCommand(True)
         DAO.DB.ExecuteNonQuery(dbCmd)

@@ -118,22 +118,7 @@ Namespace Schema
             Elapsed_Time
             Status
             Error_Message
-            ArchiveHistGUID
-            UserGUID
-            ArchiveFromDate
-            ArchiveToDate
-            NumberOfRecordsArchived
-            ArchiveFlag
-            ArchiveDate
             Deleted
-            CallTypes
-            StatusFlag
-            ArchiveHistoryID
-            PrjGuid
-            Stat
-            ErrorMessage
-            IsAggregateArchive
-            IsAggregate
         End Enum
     End Class
 End Namespace
