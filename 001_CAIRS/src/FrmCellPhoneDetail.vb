@@ -121,7 +121,7 @@ Public Class FrmCellPhoneDetail
     ''' here.
     ''' </summary>
     Private Sub amcCellPhoneMain_GridAfterCellUpdate(e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcCellPhoneMain.GridAfterCellUpdate
-        If e.Cell.Column.Key = Schema.CellPhoneMain.Fields.TelephoneNumber.ToString Then
+        If e.Cell.Column.Key = Schema.CellPhoneMain.Fields.Telephone_Number.ToString Then
             Me.ManageDirectoryNumberUpdated()
         End If
     End Sub

@@ -337,14 +337,14 @@ Public Class FrmCellPhoneMain
     ''' </summary>
     Friend Overrides ReadOnly Property SiteGuidSelected() As Guid
         Get
-            Dim FnColumnName As String = CellPhoneMain.Fields.SITE_GUID.ToString
+            Dim FnColumnName As String = CellPhoneMain.Fields.SiteGUID.ToString
             Return GuidHelper.ObjectToGuid(m_frmDetails(FnColumnName, True, False))
         End Get
     End Property
 
     Friend Overrides ReadOnly Property OrganizationGuidSelected() As Guid
         Get
-            Dim FNColumnName As String = CellPhoneMain.Fields.ORGANIZATION_GUID.ToString
+            Dim FNColumnName As String = CellPhoneMain.Fields.OrganizationGUID.ToString
             Return GuidHelper.ObjectToGuid(m_frmDetails(FNColumnName, True, False))
         End Get
     End Property

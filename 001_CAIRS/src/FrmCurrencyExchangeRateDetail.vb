@@ -121,7 +121,7 @@ Public Class FrmCurrencyExchangeRateDetail
     End Function
 
     Private Function ValidateCulture(Optional throwErrorIfEmpty As Boolean = True) As CultureInfo
-        Dim strCulture As String = StringManip.ObjectToString(amcBillingCurrency.CurrentFieldValue(Common.Schema.CurrencyExchangeRateMain.Fields.Billing_Currency_Culture.ToString))
+        Dim strCulture As String = StringManip.ObjectToString(amcBillingCurrency.CurrentFieldValue(Common.Schema.CurrencyExchangeRateMain.Fields.Currency_Culture.ToString))
 
         If String.IsNullOrEmpty(strCulture) Then
             If throwErrorIfEmpty Then
@@ -246,7 +246,7 @@ Public Class FrmCurrencyExchangeRateDetail
     Private Sub SetCultureDropdown_BuildDropdown()
         'We have the cultures. Build it as a dropdown
 
-        Dim dt As New DataTable(Properties.DropDownTableName(Common.Schema.CurrencyExchangeRateMain.Fields.Billing_Currency_Culture.ToString()))
+        Dim dt As New DataTable(Properties.DropDownTableName(Common.Schema.CurrencyExchangeRateMain.Fields.Currency_Culture.ToString()))
         dt.Columns.Add(AddCultureDropdownColumn("ValueKEY"))
         dt.Columns.Add(AddCultureDropdownColumn("DataVALUE", "Culture ID"))
         dt.Columns.Add(AddCultureDropdownColumn("Culture Name"))
@@ -272,7 +272,7 @@ Public Class FrmCurrencyExchangeRateDetail
         ds.Tables.Add(dt)
 
         'Set it as a dropdown
-        Dim column As DataColumn = ds.Tables(0).Columns(Common.Schema.CurrencyExchangeRateMain.Fields.Billing_Currency_Culture.ToString)
+        Dim column As DataColumn = ds.Tables(0).Columns(Common.Schema.CurrencyExchangeRateMain.Fields.Currency_Culture.ToString)
         ' This assumes the culture column lives in the first table of the display data.
         Properties.ColumnIsDropdown(column) = True
 
@@ -324,7 +324,7 @@ Public Class FrmCurrencyExchangeRateDetail
     End Sub
 
     Private Sub amcBillingCurrency_GridAfterCellUpdate(e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles amcBillingCurrency.GridAfterCellUpdate
-        If e.Cell.Column.Key <> Common.Schema.CurrencyExchangeRateMain.Fields.Billing_Currency_Culture.ToString Then Return
+        If e.Cell.Column.Key <> Common.Schema.CurrencyExchangeRateMain.Fields.Currency_Culture.ToString Then Return
 
         'The culture has been updated
 
@@ -337,7 +337,7 @@ Public Class FrmCurrencyExchangeRateDetail
             If culture Is Nothing Then Return
 
             ' The symbol follows the chosen culture. The direction prompts read this symbol.
-            amcBillingCurrency.CurrentCellValue(Common.Schema.CurrencyExchangeRateMain.Fields.Billing_Currency_Symbol.ToString) = culture.NumberFormat.CurrencySymbol
+            amcBillingCurrency.CurrentCellValue(Common.Schema.CurrencyExchangeRateMain.Fields.Currency_Symbol.ToString) = culture.NumberFormat.CurrencySymbol
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex)
         End Try
@@ -362,7 +362,7 @@ Public Class FrmCurrencyExchangeRateDetail
     Private Sub DoRefreshDirectionDropdown(ds As DataSet, grd As Infragistics.Win.UltraWinGrid.UltraGrid, fieldName As String, isNewRecord As Boolean)
         'Set the prompts for direction. We need the currencies.
         Dim strSystemCurrency As String = SystemSetting.LoadStandard.GetString("Current_Currency_Symbol", "$")
-        Dim strForeignCurrency As String = StringManip.ObjectToString(amcBillingCurrency.CurrentFieldValue(CurrencyExchangeRateMain.Fields.Billing_Currency_Symbol.ToString))
+        Dim strForeignCurrency As String = StringManip.ObjectToString(amcBillingCurrency.CurrentFieldValue(CurrencyExchangeRateMain.Fields.Currency_Symbol.ToString))
 
         Dim dropTable As New DropdownTableStandard(Properties.DropDownTableName(fieldName), GetType(Byte))
         AddHandler dropTable.UseDataStructureItem, AddressOf Properties.DropdownTableUseDataStructureItem
@@ -398,7 +398,7 @@ Public Class FrmCurrencyExchangeRateDetail
             Dim strSystemCurrency As String = SystemSetting.LoadStandard.GetString("Current_Currency_Symbol", "$")
             Dim systemFormat As IFormatProvider = New Displays().SetCultureInfo(strSystemCurrency)
 
-            Dim strForeignCurrency As String = StringManip.ObjectToString(amcBillingCurrency.CurrentFieldValue(CurrencyExchangeRateMain.Fields.Billing_Currency_Culture.ToString))
+            Dim strForeignCurrency As String = StringManip.ObjectToString(amcBillingCurrency.CurrentFieldValue(CurrencyExchangeRateMain.Fields.Currency_Culture.ToString))
             Dim foreignFormat As IFormatProvider = ValidateCulture(True)
 
             ' ValidateCulture(True) runs first so an empty culture reaches the label as "Culture

@@ -212,7 +212,7 @@ Public Class FrmImportUCEDataMenu
                     Dim drSearchResults() As DataRow
                     ' Single quotes are doubled for the Select filter, so a group name like O'Neil
                     ' still matches.
-                    drSearchResults = dtcpg.Select(cpg.Fn(UCE_CallPricingGroup.Fields.Name) & " = '" & sReturnedCPG.Replace("'", "''") & "'")
+                    drSearchResults = dtcpg.Select(cpg.Fn(UCE_CallPricingGroup.Fields.Call_Pricing_Group) & " = '" & sReturnedCPG.Replace("'", "''") & "'")
                     ' If two groups share a name, the GUID of the first matching row is used.
                     Dim cpgNameGUID As Guid = GuidHelper.ObjectToGuid(drSearchResults(0)(cpg.Fn(UCE_CallPricingGroup.Fields.GUID)))
 
@@ -242,7 +242,7 @@ Public Class FrmImportUCEDataMenu
 
         For i As Integer = 0 To dtCPG.Rows.Count - 1 Step 1
             Dim cpgGuid As Guid = GuidHelper.ObjectToGuid(dtCPG.Rows(i)(cpg.Fn(UCE_CallPricingGroup.Fields.GUID)))
-            Dim cpgName As String = CStr(dtCPG.Rows(i)(cpg.Fn(UCE_CallPricingGroup.Fields.Name)))
+            Dim cpgName As String = CStr(dtCPG.Rows(i)(cpg.Fn(UCE_CallPricingGroup.Fields.Call_Pricing_Group)))
             otionSet(i) = cpgName
         Next
         Return otionSet

@@ -63,8 +63,8 @@ Public Class FrmImportedRejectedCallChargesMenu
             ' supplies a billing period GUID instead. Only one of the two is set.
             If m_lastViewLoaded = MenuViews.UnbilledRejectedImportedCharges Then
                 Dim schemaUn As New Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll
-                Dim invoiceGuid As String = schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.VendorInvoiceGUID)
-                Dim accountGuid As String = schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.AccountGUID)
+                Dim invoiceGuid As String = schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.GUID)
+                Dim accountGuid As String = schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.BillingAccountGUID)
 
                 eParams.DirectoryNumber = telNumber
                 eParams.InvoiceGUID = Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(invoiceGuid).Value)
@@ -107,7 +107,7 @@ Public Class FrmImportedRejectedCallChargesMenu
         Else    'Not using Customer Codes
             If m_lastViewLoaded = MenuViews.UnbilledRejectedImportedCharges Then
                 Dim schemaUn As New Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll
-                Return schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.DirectoryNumber)
+                Return schemaUn.Fn(Unique.CAIRS.Common.Schema.View.VendorInvoiceCallChargeSummaryAll.Fields.Directory_Number)
             Else
                 Dim schema As New Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary
                 Return schema.Fn(Unique.CAIRS.Common.Schema.View.DynamicBillingBilledCallChargesSummary.Fields.Directory_Number)

@@ -24,8 +24,8 @@ Public Class UCE_CallPricingGroup
 		Dim schema As Common.Schema.UCE_CallPricingGroup = New Common.Schema.UCE_CallPricingGroup
 		impactSettings.SourceSchema = schema
 
-		' Lists are ordered by the group's Name field.
-		impactSettings.PrimarySortField = schema.Fields.Name.ToString
+		' Lists are ordered by the group's Call_Pricing_Group field.
+		impactSettings.PrimarySortField = schema.Fields.Call_Pricing_Group.ToString
 
 		impactSettings.Displays.InsertUpdate = "UCE_CallPricingGroup.InsertUpdate"
 		impactSettings.Displays.List = "UCE_CallPricingGroup.List"

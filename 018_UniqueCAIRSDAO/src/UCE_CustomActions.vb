@@ -1423,7 +1423,7 @@ Public Class UCE_CustomActions
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("SELECT " & m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.GUID, True) & " FROM UCE_DialCodesGroup")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.DialCodesGroup), "=", String.Empty, DbType.String)
+                    .AddSQLExpression(m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.Dial_Codes_Group), "=", String.Empty, DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
@@ -1623,7 +1623,7 @@ Public Class UCE_CustomActions
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("SELECT " & m_schRateTypes.Fn(UCE_RateTypes.Fields.GUID, True) & " FROM UCE_RateTypes")
                     .AddRawSQLText(" WHERE ")
-                    .AddSQLExpression(m_schRateTypes.Fn(UCE_RateTypes.Fields.RateType), "=", "", DbType.String)
+                    .AddSQLExpression(m_schRateTypes.Fn(UCE_RateTypes.Fields.Rate_Type), "=", "", DbType.String)
                     m_dbCmd = .BuildDbCommand
                 End With
             End Sub
@@ -2117,9 +2117,9 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_DialCodesGroup")
-                    .AddRawSQLText("(" & m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.DialCodesGroup, False) & ")")
+                    .AddRawSQLText("(" & m_schDialCodesGroup.Fn(Common.Schema.UCE_DialCodesGroup.Fields.Dial_Codes_Group, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(Common.Schema.UCE_DialCodesGroup.Fields.DialCodesGroup.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(Common.Schema.UCE_DialCodesGroup.Fields.Dial_Codes_Group.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With
@@ -2440,9 +2440,9 @@ Public Class UCE_CustomActions
 
                 With New DAOHelper.DAOCommandBuilder(m_daoHelper)
                     .AddRawSQLText("INSERT INTO UCE_RateTypes")
-                    .AddRawSQLText("(" & m_schRateTypes.Fn(UCE_RateTypes.Fields.RateType, False) & ")")
+                    .AddRawSQLText("(" & m_schRateTypes.Fn(UCE_RateTypes.Fields.Rate_Type, False) & ")")
                     .AddRawSQLText(" VALUES (")
-                    .AddSQLParameter(UCE_RateTypes.Fields.RateType.ToString, String.Empty, DbType.String)
+                    .AddSQLParameter(UCE_RateTypes.Fields.Rate_Type.ToString, String.Empty, DbType.String)
                     .AddRawSQLText(")")
                     m_dbCmd = .BuildDbCommand()
                 End With

@@ -183,7 +183,7 @@ Public Class VendorInvoice
         Else
             Dim _guid As Guid = LoadDefaultAccountForCalls()
             Dim _displayList As New Display.Keys.VendorInvoiceCallChargeSummaryAll.DisplayList
-            Dim _fieldName As String = _displayList.SchemaRef.Fn(View.VendorInvoiceCallChargeSummaryAll.Fields.CustomerAccountGUID, False)
+            Dim _fieldName As String = _displayList.SchemaRef.Fn(View.VendorInvoiceCallChargeSummaryAll.Fields.BillingAccountGUID, False)
             Dim _generatedGroup As New Group(SearchOperator.[OR])
             Dim _internalGroup As New Group(SearchOperator.[AND])
             _internalGroup.AddItemToSearch(New Item(_fieldName, "=", _guid, DbType.Guid, "", SimpleSqlFunctionType.None))

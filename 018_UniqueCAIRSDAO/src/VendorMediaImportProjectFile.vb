@@ -1750,7 +1750,7 @@ Public Class VendorMediaImportProjectFile
     ''' </summary>
     Private Function Do_GetCellPhoneGUIDFromNumber(ByVal p_dirNumber As String) As Guid
         Dim cellPhoneTable As New Schema.CellPhoneMain
-        Dim fldDirNum As String = cellPhoneTable.Fn(Schema.CellPhoneMain.Fields.DirectoryNumber)
+        Dim fldDirNum As String = cellPhoneTable.Fn(Schema.CellPhoneMain.Fields.Telephone_Number)
         Dim fldSetGUID As String = cellPhoneTable.Fn(Schema.CellPhoneMain.Fields.GUID)
         Dim srchItem As New Item(fldDirNum, "=", p_dirNumber, DbType.String)
         Dim dTable As DataTable = DoSelectWithoutDisplay(cellPhoneTable.TableName, srchItem, True)

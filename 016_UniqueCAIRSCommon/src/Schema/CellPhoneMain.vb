@@ -431,15 +431,11 @@ Namespace Schema
             AssignedSiteGUID
             WorkOrderNumber
             TimeDate
-            SITE_GUID
-            ORGANIZATION_GUID
             FriendlyName
             CommitmentStartDate
             BillingAccount
-            DirectoryNumber
             Cellular_Phone_Number_Provided_By
             Cellular_Carrier_GUID
-            Subscriber_GUID
             Vendor_GUID
         End Enum
     End Class

@@ -116,8 +116,6 @@ Namespace Schema
             Exchange_Rate_Miscellaneous_3
             Exchange_Rate_Miscellaneous_4
             Exchange_Rate_Miscellaneous_5
-            Billing_Currency_Culture
-            Billing_Currency_Symbol
         End Enum
     End Class
 

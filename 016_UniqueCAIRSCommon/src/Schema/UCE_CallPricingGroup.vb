@@ -137,7 +137,6 @@ Partial Public Class UCE_CallPricingGroup
     Public Enum Fields
         GUID
         Call_Pricing_Group
-        Name
     End Enum
 End Class
 End Namespace

@@ -151,7 +151,6 @@ Partial Public Class UCE_DialCodesGroup
         GUID
         Dial_Codes_Group
         Name
-        DialCodesGroup
     End Enum
 End Class
 

@@ -144,7 +144,6 @@ Partial Public Class UCE_RateTypes
         GUID
         Rate_Type
         ExtRateType
-        RateType
     End Enum
 End Class
 

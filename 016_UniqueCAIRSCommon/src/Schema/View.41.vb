@@ -549,10 +549,6 @@ Namespace Schema
                 Site
                 BillingAccountGUID
                 SiteGUID
-                VendorInvoiceGUID
-                AccountGUID
-                DirectoryNumber
-                CustomerAccountGUID
             End Enum
         End Class
 #End Region

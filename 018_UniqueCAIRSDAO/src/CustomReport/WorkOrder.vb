@@ -634,7 +634,7 @@ Friend Class WorkOrder
         End Using
         If relatedDetail.PrimaryTable Is Nothing Then Return
 
-        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.CellPhoneMain.Fields.TelephoneNumber.ToString)
+        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.CellPhoneMain.Fields.Telephone_Number.ToString)
         If dcNumber IsNot Nothing Then
             For Each drData As DataRow In relatedDetail.PrimaryTable.Rows
                 AddNumberFromRowAndColumn(drData, dcNumber, relatedDetail)

@@ -1032,12 +1032,12 @@ Namespace CustomReport.Instance.WorkOrder
 
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Site
-                    sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Site_GUID)
+                    sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.SiteGUID)
                     relationship.Site(sourceData)
 
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Subscriber
-                    sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.Subscriber_GUID)
+                    sourceData.FieldName = Sch.CellPhone.Fn(Common.Schema.CellPhoneMain.Fields.SubscriberGUID)
                     relationship.Subscriber(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialNonSwitchNumberComponentFields.Vendor
