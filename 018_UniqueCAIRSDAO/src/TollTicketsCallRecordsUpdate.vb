@@ -294,15 +294,15 @@ Public Class TollTicketsCallRecordsUpdate
         Dim dtDetailTT As DataTable
         Dim closeDateTime As DateTime
         Dim item As Search.Item
-        Dim strConnectTimeCnfPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, False)
-        Dim strCalledNumberCnfPart As String = objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.CalledNumber, False)
-        Dim strConfDetailGUIDPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.PKID, False)
+        Dim strConnectTimeCnfPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time, False)
+        Dim strCalledNumberCnfPart As String = objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.Phone_Number, False)
+        Dim strConfDetailGUIDPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.GUID, False)
         ' Passing Nothing drops the conference filter, so every open, unlinked participant of
         ' every conference is returned.
         Dim dtConfParts As DataTable = GetPartNumberConnectTime_SQLScript(Nothing)
         If dtConfParts.Rows.Count > 0 Then
             For Each drConfPart As DataRow In dtConfParts.Rows
-                TTDetailGUID = GuidHelper.ObjectToGuid(drConfPart(objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CallTicketConferenceDetailGUID, False)))
+                TTDetailGUID = GuidHelper.ObjectToGuid(drConfPart(objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.Conference_Call_Detail_GUID, False)))
                 'This section for those conference customers who call in to the detail toll ticket number and who were
                 'the requestor in the main toll ticket.  
                 'RULE:  If the operator has to put the requestor on hold for a second or third call to add a participant, then charge the
@@ -650,9 +650,9 @@ Public Class TollTicketsCallRecordsUpdate
         Dim confCallGUID As Guid = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False)))
         Dim phoneNumber As String = IsItDBNull.GetString(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.OperatorStationNumber, False)), False)
         Dim detailUTCConnect As Date = IsItDBNull.GetDate(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.UTC_Connection_To_Requestor_Made_TimeStamp, False)))
-        Dim strConnectTimeCnfPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, False)
-        Dim strCalledNumberCnfPart As String = objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.CalledNumber, False)
-        Dim strConfDetailGUIDPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.PKID, False)
+        Dim strConnectTimeCnfPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time, False)
+        Dim strCalledNumberCnfPart As String = objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.Phone_Number, False)
+        Dim strConfDetailGUIDPart As String = objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.GUID, False)
         Dim firstPartDate As Boolean = False
         ' When the detail's connect time comes back equal to Nothing, the requestor's connect time
         ' is taken from the participants below instead.
@@ -667,7 +667,7 @@ Public Class TollTicketsCallRecordsUpdate
         If dtMAtchParts.Rows.Count = 0 Then Return Nothing
 
         For Each ixDr As DataRow In dtMAtchParts.Rows
-            Dim TTDetailGUID As Guid = GuidHelper.ObjectToGuid(ixDr(objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CallTicketConferenceDetailGUID, False)))
+            Dim TTDetailGUID As Guid = GuidHelper.ObjectToGuid(ixDr(objConfParts.Fn(Schema.ConferenceCallParticipantAssignment.Fields.Conference_Call_Detail_GUID, False)))
             'This section for those conference customers who call in to the detail toll ticket number and who were
             'the requestor in the main toll ticket.  
             'RULE:  If the operator has to put the requestor on hold for a second or third call to add a participant, then charge the
@@ -786,27 +786,27 @@ Public Class TollTicketsCallRecordsUpdate
         Dim DAOCmdBuilder As New DAOHelper.DAOCommandBuilder(cmdHelper)
         If drConfTTDetail IsNot Nothing Then confCallGUID = GuidHelper.ObjectToGuid(drConfTTDetail(objConfTT.Fn(Schema.ConferenceCallTicketDetail.Fields.GUID, False)))
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.SELECT)
-        DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, True))
+        DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time, True))
         DAOCmdBuilder.AddCommaToSQLText()
-        DAOCmdBuilder.AddRawSQLText(objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.CalledNumber, True))
+        DAOCmdBuilder.AddRawSQLText(objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.Phone_Number, True))
         DAOCmdBuilder.AddCommaToSQLText()
-        DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.PKID, True))
+        DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.GUID, True))
         DAOCmdBuilder.AddCommaToSQLText()
-        DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CallTicketConferenceDetailGUID, True))
+        DAOCmdBuilder.AddRawSQLText(objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.Conference_Call_Detail_GUID, True))
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.FROM)
         DAOCmdBuilder.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin _
-                                    (objCallPartAssn.TableName, objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.ConferenceParticipantMasterGUID, False), _
-                                     objConfCallPart.TableName, objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.PKID, False), True, Nothing, False))
+                                    (objCallPartAssn.TableName, objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.ParticipantGUID, False), _
+                                     objConfCallPart.TableName, objConfCallPart.Fn(Schema.ConferenceParticipantMaster.Fields.GUID, False), True, Nothing, False))
 
         DAOCmdBuilder.AddWhereClause()
         If drConfTTDetail IsNot Nothing Then
             DAOCmdBuilder.AddSQLExpression _
-                (objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CallTicketConferenceDetailGUID, False), _
+                (objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.Conference_Call_Detail_GUID, False), _
                  "=", confCallGUID, DbType.Guid)
             DAOCmdBuilder.AddAndClause()
         End If
         ' A participant qualifies only while EndForBoth is False, CallRecordGUID is null and
-        ' UTCOpenForParticipant is set. Once linked, it drops out of later runs.
+        ' UTC_Connect_Date_Time is set. Once linked, it drops out of later runs.
         DAOCmdBuilder.AddSQLExpression _
             (objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.EndForBoth, False), _
              "=", False, DbType.Boolean)  'if this participant left, this equality false will be false.
@@ -819,7 +819,7 @@ Public Class TollTicketsCallRecordsUpdate
         ' This condition guarantees that the open-time values read by the callers are never
         ' DBNull.
         DAOCmdBuilder.AddSQLExpression _
-                    (objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTCOpenForParticipant, False), _
+                    (objCallPartAssn.Fn(Schema.ConferenceCallParticipantAssignment.Fields.UTC_Connect_Date_Time, False), _
                      " IS NOT ", DBNull.Value, DbType.Guid)
         Dim cmd As System.Data.Common.DbCommand = DAOCmdBuilder.BuildDbCommand(True)
         ansDS = cmdHelper.DB.ExecuteDataSet(cmd)
@@ -841,7 +841,7 @@ Public Class TollTicketsCallRecordsUpdate
             'process conference call ticket assignment participant
             If ConfPartCallTT_PKID <> Guid.Empty Then
                 With objConfPart
-                    Dim item = New Search.Item(.Fn(Schema.ConferenceCallParticipantAssignment.Fields.PKID, False), "=", ConfPartCallTT_PKID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
+                    Dim item = New Search.Item(.Fn(Schema.ConferenceCallParticipantAssignment.Fields.GUID, False), "=", ConfPartCallTT_PKID, DbType.Guid, "", Search.SimpleSqlFunctionType.None)
                     Dim dtPart As DataTable = DoSelectWithoutDisplay(.TableName, item, True, Nothing, 0, "*", Nothing, False)
                     ' Rows(0) throws when the assignment row no longer exists.
                     dtPart.Rows(0)(.Fn(Schema.ConferenceCallParticipantAssignment.Fields.CallRecordGUID, False)) = CallRecordGUID

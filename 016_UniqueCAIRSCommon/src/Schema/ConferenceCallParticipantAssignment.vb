@@ -165,10 +165,6 @@ Partial Public Class ConferenceCallParticipantAssignment
         AGENTKEY
         CONNECTIONTIME
         CONNECTIONTIME_ZULU
-        UTCOpenForParticipant
-        PKID
-        CallTicketConferenceDetailGUID
-        ConferenceParticipantMasterGUID
         EndForBoth
         ToTollTicketConferenceCallGuid
     End Enum

@@ -137,8 +137,6 @@ Partial Public Class ConferenceParticipantMaster
         Rank
         Location
         PhoneNumber
-        CalledNumber
-        PKID
     End Enum
 End Class
 End Namespace
