@@ -144,7 +144,7 @@ Public Class MediaImport
         'build the rows for the new column
         For Each callTypeRow In callTypeTable.Rows
             newRow = dtCallTypes.NewRow()
-            newRow.Item("Original Call Type") = callTypeRow(dtype.Fn(UCE_CallTypes.Fields.TYPE))
+            newRow.Item("Original Call Type") = callTypeRow(dtype.Fn(UCE_CallTypes.Fields.Call_Type))
             dtCallTypes.Rows.Add(newRow)
             pkVal += 1
         Next
@@ -179,8 +179,8 @@ Public Class MediaImport
         For Each row As DataRow In dtType.Rows
             Try
                 callTypeRow = dtCallTypes.NewRow()
-                callTypeRow.Item("Original Call Type") = row(dType.Fn(UCE_CallTypes.Fields.TYPE))
-                callTypeCombo.Items.Add(row(dType.Fn(UCE_CallTypes.Fields.TYPE)))
+                callTypeRow.Item("Original Call Type") = row(dType.Fn(UCE_CallTypes.Fields.Call_Type))
+                callTypeCombo.Items.Add(row(dType.Fn(UCE_CallTypes.Fields.Call_Type)))
                 dtCallTypes.Rows.Add(callTypeRow)
             Catch ex As Exception
 

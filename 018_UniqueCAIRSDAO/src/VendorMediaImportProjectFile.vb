@@ -641,7 +641,7 @@ Public Class VendorMediaImportProjectFile
         ' if exchRateGUID is all zero, return exch rate equal 1(USD)
         If p_exchRateGUID = Guid.Empty Then Return 1
         Dim exchRateTable As New Schema.UCE_ExchangeRate
-        Dim fldExchRate As String = exchRateTable.Fn(Schema.UCE_ExchangeRate.Fields.Rate)
+        Dim fldExchRate As String = exchRateTable.Fn(Schema.UCE_ExchangeRate.Fields.Conversion_Rate)
         Dim itm As New Item("GUID", "=", p_exchRateGUID, DbType.Guid)
         Dim dt As DataTable = DoSelectWithoutDisplay(exchRateTable.TableName, itm, True)
         If dt.Rows.Count > 0 Then

@@ -164,7 +164,6 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         Call_Type
         TypeOfServiceGUID
         Do_Not_Bill
-        TYPE
         CallType
         TypeofService
         Pricing

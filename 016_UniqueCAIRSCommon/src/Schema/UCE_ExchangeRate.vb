@@ -152,7 +152,6 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
         DialCodesGroupGUID
         DateCreated
         MadeLive
-        Rate
     End Enum
 End Class
 
