@@ -31,21 +31,21 @@ Public Class CallRecord
     Private Shared schCall As New Schema.CallRecord
     Private Shared fldGuid As String = schCall.Fn(Schema.CallRecord.Fields.GUID)
     Private Shared fldExtension As String = schCall.Fn(Schema.CallRecord.Fields.Extension)
-    Private Shared fldNumber As String = schCall.Fn(Schema.CallRecord.Fields.Number)
-    Private Shared fldCallDate As String = schCall.Fn(Schema.CallRecord.Fields.CallDate)
-    Private Shared fldCallTime As String = schCall.Fn(Schema.CallRecord.Fields.CallDate)
+    Private Shared fldNumber As String = schCall.Fn(Schema.CallRecord.Fields.Called_Number)
+    Private Shared fldCallDate As String = schCall.Fn(Schema.CallRecord.Fields.Call_Date)
+    Private Shared fldCallTime As String = schCall.Fn(Schema.CallRecord.Fields.Call_Date)
     Private Shared fldDuration As String = schCall.Fn(Schema.CallRecord.Fields.Duration)
-    Private Shared fldBillHistory As String = schCall.Fn(Schema.CallRecord.Fields.BillHistoryGuid)
-    Private Shared fldBACGUID As String = schCall.Fn(Schema.CallRecord.Fields.BillingAccountCodeGuid)
-    Private Shared fldOrgGUID As String = schCall.Fn(Schema.CallRecord.Fields.BillingOrgGuid)
-    Private Shared fldExtStat As String = schCall.Fn(Schema.CallRecord.Fields.BillExtStatus)
-    Private Shared fldExtUpdate As String = schCall.Fn(Schema.CallRecord.Fields.BillExtStatus)
-    Private Shared fldBASGUID As String = schCall.Fn(Schema.CallRecord.Fields.BillingAccountSubGuid)
-    Private Shared fldSiteGUID As String = schCall.Fn(Schema.CallRecord.Fields.BillingSiteGuid)
-    Private Shared fldAuthCode As String = schCall.Fn(Schema.CallRecord.Fields.AuthCode)
+    Private Shared fldBillHistory As String = schCall.Fn(Schema.CallRecord.Fields.BilledHistoryGUID)
+    Private Shared fldBACGUID As String = schCall.Fn(Schema.CallRecord.Fields.BACGUID)
+    Private Shared fldOrgGUID As String = schCall.Fn(Schema.CallRecord.Fields.OrgGUID)
+    Private Shared fldExtStat As String = schCall.Fn(Schema.CallRecord.Fields.Extension_Updated)
+    Private Shared fldExtUpdate As String = schCall.Fn(Schema.CallRecord.Fields.Extension_Updated)
+    Private Shared fldBASGUID As String = schCall.Fn(Schema.CallRecord.Fields.BASGUID)
+    Private Shared fldSiteGUID As String = schCall.Fn(Schema.CallRecord.Fields.SiteGUID)
+    Private Shared fldAuthCode As String = schCall.Fn(Schema.CallRecord.Fields.Auth_Code)
     Private Shared fldSwitchGUID As String = schCall.Fn(Schema.CallRecord.Fields.SwitchGuid)
-    Private Shared fldCellImported As String = schCall.Fn(Schema.CallRecord.Fields.ImportedDate)
-    Private Shared fldType As String = schCall.Fn(Schema.CallRecord.Fields.CallType)
+    Private Shared fldCellImported As String = schCall.Fn(Schema.CallRecord.Fields.Cell_Phone_Imported)
+    Private Shared fldType As String = schCall.Fn(Schema.CallRecord.Fields.Call_Type)
     Private Shared fldSubscriberGUID As String = schCall.Fn(Schema.CallRecord.Fields.SubscriberGuid)
 
 #Region "Duplicate"
@@ -365,7 +365,7 @@ Public Class CallRecord
 
         Dim schArchive As New Schema.ArchiveHistory
         Dim fldGuid As String = schArchive.Fn(Schema.ArchiveHistory.Fields.GUID)
-        Dim fldErrorMsg As String = schArchive.Fn(Schema.ArchiveHistory.Fields.ErrorMessage)
+        Dim fldErrorMsg As String = schArchive.Fn(Schema.ArchiveHistory.Fields.Error_Message)
         Dim fldStatus As String = schArchive.Fn(Schema.ArchiveHistory.Fields.Status)
 
         bldr.AddRawSQLText("UPDATE " & schArchive.TableName & " SET ")

@@ -479,18 +479,7 @@ Partial Public Class CallRecord
         TelephoneExtension
         CallType
         Foreign_Currency_Cost
-        Number
-        CallDate
-        BillHistoryGuid
-        BillingAccountCodeGuid
-        BillingOrgGuid
-        BillExtStatus
-        BillingAccountSubGuid
-        BillingSiteGuid
-        AuthCode
-        ImportedDate
         Reimbursable
-        BilledHistoryRecordGUID
         ChargeSummaryGUID
         TotalCallCharge
         ChargeType
@@ -498,26 +487,10 @@ Partial Public Class CallRecord
         CallChargeOrigin
         BilledDialledNumber
         UTCDateTime
-        TelephoneNumber
-        PKID
         ConvertedUsing
         Bill
-        Chosen
-        VendorMediaImportProjectGroupGUID
-        VendorMediaProjectFileGUID
-        CellPhoneImport
-        CallCost
         OriginalVendorMediaImportFileGUID
-        BilledPeriod
         CallTypeRef
-        BillingExecutionGUID
-        DirectoryNumber
-        CallDurationMinutes
-        CallStartDateTime
-        CallRecordGUID
-        CallDateTimeStart
-        CallingPhone
-        Org
         UseDateTime
         EndTime
         ChargeableDuration

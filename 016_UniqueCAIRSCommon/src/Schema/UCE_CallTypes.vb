@@ -164,10 +164,8 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
         Call_Type
         TypeOfServiceGUID
         Do_Not_Bill
-        TYPE
         CallType
         TypeofService
-        Call_Record_Type
         Pricing
         CallTypeAutoBill
         _Customer_Visibility
