@@ -210,11 +210,11 @@ Public Class FrmEquipmentAndServiceDetails
         Get
             ' For a Guid, Return Nothing yields Guid.Empty, so a blank type column gives the empty
             ' GUID.
-            If Me.PrimaryDataset.Tables(0).Rows(0).Item(Common.Schema.EquipmentServiceMain.Fields.GUIDEquipmentServiceType.ToString).ToString.Trim.Equals("") Then
+            If Me.PrimaryDataset.Tables(0).Rows(0).Item(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString).ToString.Trim.Equals("") Then
                 Return Nothing
             End If
 
-            Return DirectCast(Me.PrimaryDataset.Tables(0).Rows(0).Item(Common.Schema.EquipmentServiceMain.Fields.GUIDEquipmentServiceType.ToString), System.Guid)
+            Return DirectCast(Me.PrimaryDataset.Tables(0).Rows(0).Item(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString), System.Guid)
         End Get
     End Property
 

@@ -38,7 +38,7 @@ Public Class FrmEquipmentAndServiceItemsDetail
         '' If billable cost inventory policy is None, then hide the display of Inventory Policy Column.
         If BillableCostInventoryPolicy = EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
             With GridControl1.uGrid.DisplayLayout.Bands(0)
-                .Columns(EquipmentServiceItem.Fields.UseQty.ToString).Hidden = True
+                .Columns(EquipmentServiceItem.Fields.Total_Quantity_Available.ToString).Hidden = True
             End With
         End If
 
@@ -56,8 +56,8 @@ Public Class FrmEquipmentAndServiceItemsDetail
     Private Sub m_treeControl_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeControl.AfterRowAdded
         If e.uniqueBand Is m_treeControl.PrimaryBand Then
             e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString, m_treeControl.PrimarySearchGuid)
-            e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Status.ToString, Unique.DTO.Table.EquipmentServiceItem.ItemStatus.Existing)
-            e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.UseQty.ToString, 1) ' By Default when a new item is created set the UseQty value to 1
+            e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Item_Status.ToString, Unique.DTO.Table.EquipmentServiceItem.ItemStatus.Existing)
+            e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Total_Quantity_Available.ToString, 1) ' By Default when a new item is created set its quantity to 1
             e.rowManagerForNewRow.UpdateFieldIfFound(EquipmentServiceItem.Fields.Description.ToString, "Automatic By Setting")
         End If
 

@@ -155,7 +155,7 @@ Public Class ConfigurationPackageItems
         Dim helper As New DAO.DAOHelper(Nothing, Nothing, Nothing)
         ' There are two lookups: the billable cost gives its type, and the type gives its
         ' inventory policy.
-        Dim equipGuid As Guid = CType(ExecuteScalarByRecord(helper, schEquip.TableName, schEquip.Fn(Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_Guid, False), _
+        Dim equipGuid As Guid = CType(ExecuteScalarByRecord(helper, schEquip.TableName, schEquip.Fn(Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), _
                                           entityGuid, "GUID", False), Guid)
 
         Dim schType As New Schema.EquipmentServiceType()
@@ -180,7 +180,7 @@ Public Class ConfigurationPackageItems
     Private Sub GetDropdown_ForBillableItem_ManageEachItemPolicy(ByVal p_modelState As Utilities.ModelState, ByVal policy As Schema.EquipmentServiceType.InventoryPolicy, ByVal equipGuid As Guid, ByVal helper As DAO.DAOHelper)
         Dim availView As New Schema.View.EquipmentServiceItemAvailability()
 
-        Dim cb As DAOHelper.DAOCommandBuilder = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, availView.Fn(Schema.EquipmentServiceItem.Fields.Guid), {availView.Fn(Schema.EquipmentServiceItem.Fields.Entity_Name)}, availView.ViewName, True)
+        Dim cb As DAOHelper.DAOCommandBuilder = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, availView.Fn(Schema.EquipmentServiceItem.Fields.Guid), {availView.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID)}, availView.ViewName, True)
 
         Dim packItemGuid As Guid = CType(p_modelState.HashTable(Schema.ConfigurationPackageItems.Fields.EquipmentServiceItemGUID.ToString()), Guid)
         Dim packEntityName As String = Schema.View.ConfigurationPackageItemList.AdditionalFields.Configuration_Package_Items_Guid.ToString()
@@ -188,7 +188,7 @@ Public Class ConfigurationPackageItems
 
         Dim srchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
         Dim entityNameGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        entityNameGrp.AddItemToSearch(New Utilities.Search.Item(availView.Fn(Schema.EquipmentServiceItem.Fields.Billable_Cost_GUID), "=", equipGuid, System.Data.DbType.Guid))
+        entityNameGrp.AddItemToSearch(New Utilities.Search.Item(availView.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID), "=", equipGuid, System.Data.DbType.Guid))
         If Not Utilities.GuidHelper.IsGuidValueEmpty(entityName) Then
             'Add billable item if exists in package item and entity type is not yet updated
             entityNameGrp.AddItemToSearch(New Utilities.Search.Item(availView.Fn(Schema.EquipmentServiceItem.Fields.Package), "=", CType(entityName, Guid), System.Data.DbType.Guid))
@@ -223,15 +223,15 @@ Public Class ConfigurationPackageItems
         ' Shared also returns the entity GUID, serial number and suggested sell price. Other
         ' policies return only the name.
         If policy = Schema.EquipmentServiceType.InventoryPolicy.Shared Then
-            cb = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, schInv.Fn(Schema.EquipmentServiceItem.Fields.Guid, False), {schInv.Fn(Schema.EquipmentServiceItem.Fields.Entity_Guid, False), schInv.Fn(Schema.EquipmentServiceItem.Fields.Entity_Name, False), schInv.Fn(Schema.EquipmentServiceItem.Fields.Serial_Number, False), schInv.Fn(Schema.EquipmentServiceItem.Fields.Suggested_Sell, False)}, schInv.TableName, True)
+            cb = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, schInv.Fn(Schema.EquipmentServiceItem.Fields.Guid, False), {schInv.Fn(Schema.EquipmentServiceItem.Fields.Entity_Guid, False), schInv.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False), schInv.Fn(Schema.EquipmentServiceItem.Fields.Serial_Number, False), schInv.Fn(Schema.EquipmentServiceItem.Fields.Suggested_Sell, False)}, schInv.TableName, True)
         Else
-            cb = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, schInv.Fn(Schema.EquipmentServiceItem.Fields.Guid, False), {schInv.Fn(Schema.EquipmentServiceItem.Fields.Entity_Name, False)}, schInv.TableName, True)
+            cb = DAO.DropDowns.BuildGenericDropdownSelectSql(helper, schInv.Fn(Schema.EquipmentServiceItem.Fields.Guid, False), {schInv.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID, False)}, schInv.TableName, True)
         End If
 
         Dim packGuid As Object = p_modelState.HashTable(Schema.View.ConfigurationPackageItemList.AdditionalFields.Configuration_Package_Items_Guid.ToString())
 
         Dim serGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        serGrp.AddItemToSearch(New Utilities.Search.Item(schInv.Fn(Schema.EquipmentServiceItem.Fields.Billable_Cost_GUID, False), "=", equipGuid, System.Data.DbType.Guid))
+        serGrp.AddItemToSearch(New Utilities.Search.Item(schInv.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID, False), "=", equipGuid, System.Data.DbType.Guid))
 
         ' An empty package GUID adds no Package filter, so items of this cost are listed whatever
         ' package they belong to.
@@ -391,8 +391,8 @@ Public Class ConfigurationPackageItems
         Dim retDS As New DataSet
 
         Dim schBillCost As New Schema.EquipmentServiceMain()
-        Dim fnSvcCost = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Service_Cost_Name, False)
-        Dim fnSubCost = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Subcost_Name, False)
+        Dim fnSvcCost = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False)
+        Dim fnSubCost = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Part_Name, False)
 
         ' As with the data set lists, the query runs twice with name columns swapped. Is_Tax and
         ' Tax_Calculation_Type ride along in both.
@@ -422,14 +422,14 @@ Public Class ConfigurationPackageItems
                                                             schBillCost.TableName, True)
 
         Dim serGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.[AND])
-        serGrp.AddItemToSearch(New Utilities.Search.Item(schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_Guid, False), "=", equipGuid, System.Data.DbType.Guid))
+        serGrp.AddItemToSearch(New Utilities.Search.Item(schBillCost.Fn(Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID, False), "=", equipGuid, System.Data.DbType.Guid))
         cbData.AddWhereClauseFromSearchGroup(serGrp, True)
 
         Dim schPack As New Schema.View.ConfigurationPackageItemList()
         Dim colName As String
         ' The table name depends on exact string equality with this Fn result. The first table is
         ' named for Billable_Cost_Guid and the other for Billable_Cost.
-        If fnFirstField = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Service_Cost_Name, False) Then
+        If fnFirstField = schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name, False) Then
             colName = schPack.Fn(Schema.ConfigurationPackageItems.Fields.EquipmentServiceMainGUID, False)
         Else
             colName = Schema.View.ConfigurationPackageItemList.AdditionalFields.PartNameGUID.ToString()

@@ -464,7 +464,7 @@ Public Class EquipmentServiceAssignedItem
         If costTypeGuid = Guid.Empty Then
             'Get the missing Guid.
             newType = ExecuteScalarByRecord(p_daohelper, schBilledItems.TableName,
-                           schBilledItems.Fn(Schema.EquipmentServiceMain.Fields.EquipmentOrServiceTypeGUID), billCostGuid, "GUID", False)
+                           schBilledItems.Fn(Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID), billCostGuid, "GUID", False)
 
             costTypeGuid = CType(newType, Guid)
         End If
@@ -499,14 +499,14 @@ Public Class EquipmentServiceAssignedItem
 
         'Leave TotalQuantityAvailable out of the select statement when inventory policy is "NotApplicable".
         If policy = Schema.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then
-            selectCols = {schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Name),
-                          schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.SerialNumber),
+            selectCols = {schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID),
+                          schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Serial_Number),
                           schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.PartNumber)}
         Else
-            selectCols = {schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Name),
-                          schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.SerialNumber),
+            selectCols = {schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID),
+                          schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Serial_Number),
                           schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.PartNumber),
-                          schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.TotalQuantityAvailable)}
+                          schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Total_Quantity_Available)}
         End If
         mySql = DropDowns.BuildGenericDropdownSelectSql(helper, schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.GUID),
                                                         selectCols, schBilledItems.TableName, True)
@@ -518,7 +518,7 @@ Public Class EquipmentServiceAssignedItem
 
         ' Under TotalAvailable, only items with stock left are offered.
         If policy = Schema.EquipmentServiceType.InventoryPolicy.Restrict_by_Total_Quantity Then
-            gNewSearch.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.TotalQuantityAvailable), ">", 0, DbType.Decimal, "", Utilities.Search.SimpleSqlFunctionType.None))
+            gNewSearch.AddItemToSearch(New Utilities.Search.Item(schBilledItems.Fn(Schema.EquipmentServiceItem.Fields.Total_Quantity_Available), ">", 0, DbType.Decimal, "", Utilities.Search.SimpleSqlFunctionType.None))
         End If
 
         'Add the current item, if it has a value, and tie the two search groups together as an OR. 
@@ -1300,7 +1300,7 @@ Public Class EquipmentServiceAssignedItem
 
         command.AddSelectClause()
         command.AddTopClause(1)
-        command.AddRawSQLText(schBillCost.Fn(Schema.EquipmentServiceMain.Fields.SAFETY_STOCK_LEVEL))
+        command.AddRawSQLText(schBillCost.Fn(Schema.EquipmentServiceMain.Fields.Low_Safety_Stock_Level))
         command.AddFromClause()
         command.AddRawSQLText(schBillCost.TableName)
         command.AddWhereClause()

@@ -70,7 +70,7 @@ Public Class EquipmentServiceGlobalChange
         cmdBuilder.AddRawSQLText("UPDATE ")
         cmdBuilder.AddRawSQLText(mainSchema.TableName)
         cmdBuilder.AddRawSQLText(" SET ")
-        cmdBuilder.AddSQLExpression(mainSchema.Fn(Schema.EquipmentServiceMain.Fields.ContactVendorGUID), "=", p_VendorGUID, DbType.Guid)
+        cmdBuilder.AddSQLExpression(mainSchema.Fn(Schema.EquipmentServiceMain.Fields.VendorGUID), "=", p_VendorGUID, DbType.Guid)
 
         cmdBuilder.AddRawSQLText(" WHERE ")
         ' Limits the update to the one main record with this GUID.

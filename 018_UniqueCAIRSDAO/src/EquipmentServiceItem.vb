@@ -108,7 +108,7 @@ Public Class EquipmentServiceItem
             If BillingCost <> Common.Schema.EquipmentServiceType.InventoryPolicy.Do_Not_Track_Quantity Then Return
             Dim billingCostMainGUID As Guid = row.Item("GUID")
             Dim cp As New ParseArgs(DTO.Table.AutoNumberSchema.Component.Equipment_Service_ID)
-            cp.EquipmentServiceName = StringManip.ObjectToString(row.Item(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceName.ToString))
+            cp.EquipmentServiceName = StringManip.ObjectToString(row.Item(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name.ToString))
             Dim itemID As String = StandardActions.GenerateNumber(cp)
             Dim m As New ModelState(String.Empty)
             ' MyClass calls this class's own implementations even if a subclass overrides them.
@@ -120,8 +120,8 @@ Public Class EquipmentServiceItem
             Dim newRow As DataRow = dt.NewRow
             newRow.Item("GUID") = Guid.NewGuid
             newRow.Item(Common.Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString) = billingCostMainGUID
-            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Status.ToString) = DTO.Table.EquipmentServiceItem.ItemStatus.Existing
-            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.ItemID.ToString) = itemID
+            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Item_Status.ToString) = DTO.Table.EquipmentServiceItem.ItemStatus.Existing
+            newRow.Item(Common.Schema.EquipmentServiceItem.Fields.Equipment_or_Service_ID.ToString) = itemID
             dt.Rows.Add(newRow)
             ' The insert goes through this class's DoInsert, so the automatic-number rule is
             ' applied to the new row as well.

@@ -189,7 +189,7 @@ Public Class EquipmentServiceMain
         dataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
         Dim dataTable As DataTable = dataSet.Tables(0)
         SetColumnCaptionIfColumnExists(dataTable, Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString(), frontText + " Type")
-        SetColumnCaptionIfColumnExists(dataTable, Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceName.ToString(), frontText + " Name")
+        SetColumnCaptionIfColumnExists(dataTable, Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name.ToString(), frontText + " Name")
     End Sub
     ''' <summary>
     ''' Captions stay unchanged when the model state has no IsServiceType entry. CBool throws if the

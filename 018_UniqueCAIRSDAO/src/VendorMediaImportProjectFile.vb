@@ -1780,7 +1780,7 @@ Public Class VendorMediaImportProjectFile
     ' get the billable item guid by billable code guid
     Private Function GetBillableItem(ByVal p_bCostGuid As Guid) As Guid
         Dim itemTable As New Schema.EquipmentServiceItem
-        Dim fldBillCost As String = itemTable.Fn(Schema.EquipmentServiceItem.Fields.EquipmentorServiceMainGUID)
+        Dim fldBillCost As String = itemTable.Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID)
         Dim itm As New Item(fldBillCost, "=", p_bCostGuid, DbType.Guid)
         Dim dt As DataTable = DoSelectWithoutDisplay(itemTable.TableName, itm, True)
         If dt.Rows.Count > 0 Then
@@ -2092,8 +2092,8 @@ Public Class VendorMediaImportProjectFile
         Dim fldNbrUnits As String
         With New Schema.EquipmentServiceItem
             fldEquipService = .Fn(Schema.EquipmentServiceItem.Fields.GUID)
-            fldBillCost = .Fn(Schema.EquipmentServiceItem.Fields.EquipmentorServiceMainGUID)
-            fldNbrUnits = .Fn(Schema.EquipmentServiceItem.Fields.NumberofUnits)
+            fldBillCost = .Fn(Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID)
+            fldNbrUnits = .Fn(Schema.EquipmentServiceItem.Fields.Total_Quantity_Available)
 
             builder.AddRawSQLText("INSERT INTO " & .TableName)
             builder.AddRawSQLText(" (" & fldEquipService & ", " & fldBillCost & ", " & fldNbrUnits)

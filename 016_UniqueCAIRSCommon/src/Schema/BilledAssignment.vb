@@ -329,8 +329,6 @@ Partial Public Class BilledAssignment
         GUID_Component_Parent
         Delete_Flag
         End_Date
-        Active_Date
-        Billed_Assignment_Status
         Last_Billed_Date
         BuildingGUID
     End Enum

@@ -205,21 +205,11 @@ Partial Public Class EquipmentServiceItem
         Item_Information_2
         Item_Information_3
         Item_Information_4
-        UseQty
-        Status
         Description
-        BillableCostGuid
-        SerialNumber
-        PropertyId
         Name
         PartNumber
-        TotalQuantityAvailable
         EquipmentServiceAssignedItemGUID
-        ItemID
-        EquipmentorServiceMainGUID
-        NumberofUnits
         Entity_Name
-        Billable_Cost_GUID
         Package
         Entity_Guid
         Suggested_Sell
@@ -230,8 +220,6 @@ Partial Public Class EquipmentServiceItem
         BillableTypeGUID
         Quantity
         ParentGUID
-        Equipment_Service_Main_GUID
-        Equipment_Spec_GUID
     End Enum
 End Class
 

@@ -319,20 +319,10 @@ Partial Public Class EquipmentServiceMain
         ES_Misc_3
         ES_Misc_4
         ES_Misc_5
-        GUIDEquipmentServiceType
-        BillableCostTypeGuid
-        OneTimeCost
-        MonthlyCost
         UNIT_OF_MEASURE
-        EquipmentOrServiceTypeGUID
-        SAFETY_STOCK_LEVEL
-        ContactVendorGUID
-        EquipmentServiceName
         EquipmentorServiceName
         VendorEquipmentName
         Subcost_Name
-        Equipment_Service_Type_Guid
-        Service_Cost_Name
         Is_Tax
         Tax_Calculation_Type
         EquipmentGUID
@@ -340,9 +330,6 @@ Partial Public Class EquipmentServiceMain
         BillableID
         EquipmentServiceTypeName
         Name
-        Speed_Class
-        Equipment_Manufacturer_GUID
-        Equipment_Model_GUID
     End Enum
 End Class
 End Namespace

@@ -241,7 +241,7 @@ Public Class EquipmentBindingManager
         End If
 
         ' Equipment Type changed, Update the dropdowns, blank all related fields
-        Dim colName As String = schCost.Fn(EquipmentServiceMain.Fields.BillableCostTypeGuid)
+        Dim colName As String = schCost.Fn(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID)
         If e.RelatedDropdownData.HasColumn(colName) Then
             helperAssigned.Values.BillableCostTypeGUID = GuidHelper.ObjectToGuid(e.RelatedDropdownData.GetValue(colName))
             ' Passes False so the equipment name and part just taken from the same dropdown row
@@ -256,7 +256,7 @@ Public Class EquipmentBindingManager
             Exit Sub
         End If
 
-        Dim colName As String = EquipmentServiceItem.Fields.BillableCostGuid.ToString()
+        Dim colName As String = EquipmentServiceItem.Fields.EquipmentServiceMainGUID.ToString()
         If e.RelatedDropdownData.HasColumn(colName) Then
             Dim tmpGuid As Guid
             tmpGuid = GuidHelper.ObjectToGuid(e.RelatedDropdownData.GetValue(colName))
@@ -275,7 +275,7 @@ Public Class EquipmentBindingManager
             Exit Sub
         End If
 
-        Dim colName As String = schItem.Fn(EquipmentServiceItem.Fields.SerialNumber)
+        Dim colName As String = schItem.Fn(EquipmentServiceItem.Fields.Serial_Number)
         If e.RelatedDropdownData.HasColumn(colName) Then
             Dim tmpSerial As String
             tmpSerial = StringManip.ObjectToString(e.RelatedDropdownData.GetValue(colName))
@@ -294,7 +294,7 @@ Public Class EquipmentBindingManager
             Exit Sub
         End If
 
-        Dim colName As String = schItem.Fn(EquipmentServiceItem.Fields.PropertyId)
+        Dim colName As String = schItem.Fn(EquipmentServiceItem.Fields.Property_Identifier)
         If e.RelatedDropdownData.HasColumn(colName) Then
             Dim tmpPropId As String
             tmpPropId = StringManip.ObjectToString(e.RelatedDropdownData.GetValue(colName))
@@ -310,7 +310,7 @@ Public Class EquipmentBindingManager
             Exit Sub
         End If
 
-        Dim colName As String = schCost.Fn(EquipmentServiceMain.Fields.OneTimeCost)
+        Dim colName As String = schCost.Fn(EquipmentServiceMain.Fields.One_Time_Cost)
         If e.RelatedDropdownData.HasColumn(colName) Then
             Dim tmpCost As Decimal?
             tmpCost = ConvHelper.TryDecimal(e.RelatedDropdownData.GetValue(colName))
@@ -326,7 +326,7 @@ Public Class EquipmentBindingManager
             Exit Sub
         End If
 
-        Dim colName As String = schCost.Fn(EquipmentServiceMain.Fields.MonthlyCost)
+        Dim colName As String = schCost.Fn(EquipmentServiceMain.Fields.Recurring_Cost)
         If e.RelatedDropdownData.HasColumn(colName) Then
             Dim tmpCost As Decimal?
             tmpCost = ConvHelper.TryDecimal(e.RelatedDropdownData.GetValue(colName))
@@ -344,7 +344,7 @@ Public Class EquipmentBindingManager
         If e.RelatedDropdownData.HasColumn(schItem.FnDropdownSerialNumberGuid) Then
             ' Equipment Name selected, Update Serial Numbers
             Dim serialNumGuid As Guid = GuidHelper.ObjectToGuid(e.RelatedDropdownData.GetValue(schItem.FnDropdownSerialNumberGuid))
-            Dim serialNumValue As String = StringManip.ObjectToString(e.RelatedDropdownData.GetValue(schItem.Fn(EquipmentServiceItem.Fields.SerialNumber)))
+            Dim serialNumValue As String = StringManip.ObjectToString(e.RelatedDropdownData.GetValue(schItem.Fn(EquipmentServiceItem.Fields.Serial_Number)))
             ' An empty serial GUID from the name dropdown means no specific item. When the row's
             ' inventory policy is not Empty, the serial is cleared and the serial dropdown is left
             ' alone. Only an Empty policy gets a fresh GUID shown as "(Generate Automatically)".

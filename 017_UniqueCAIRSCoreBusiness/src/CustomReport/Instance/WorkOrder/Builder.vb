@@ -398,8 +398,8 @@ Namespace CustomReport.Instance.WorkOrder
             Dim tblEquipMain As Transfer.Data.Table = GetTableStructure_ReturnChildTable(tblEquipItem, Sch.Equipment.TableName, actionIfMissing, String.Empty)
 
             If tblEquipMain IsNot Nothing AndAlso actionIfMissing = ReportBuilder.MissingTableAction.AddTable AndAlso tblEquipMain.ParentRelationship.Count = 0 Then
-                Dim pkname = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_Service_Main_GUID)
-                ' The equipment item table must carry Equipment_Service_Main_GUID so that the
+                Dim pkname = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.EquipmentServiceMainGUID)
+                ' The equipment item table must carry EquipmentServiceMainGUID so that the
                 ' equipment main rows can be joined to it.
                 AddStandardColumnIfMissing(tblEquipItem, pkname)
                 tblEquipMain.ParentRelationship.Add(pkname, "GUID")
@@ -419,7 +419,7 @@ Namespace CustomReport.Instance.WorkOrder
             Dim tblEquipType As Transfer.Data.Table = GetTableStructure_ReturnChildTable(tblEquipMain, Sch.EquipType.TableName, actionIfMissing, String.Empty)
 
             If tblEquipType IsNot Nothing AndAlso actionIfMissing = ReportBuilder.MissingTableAction.AddTable AndAlso tblEquipType.ParentRelationship.Count = 0 Then
-                Dim pkname = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_GUID)
+                Dim pkname = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID)
                 AddStandardColumnIfMissing(tblEquipMain, pkname)
                 tblEquipType.ParentRelationship.Add(pkname, "GUID")
             End If
@@ -1220,7 +1220,7 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Equipment_Or_Service_Name
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Speed_Class)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Total_One_Time_Cost
                     sourceData.TableName = Sch.AssnEquip.ViewName
@@ -1237,11 +1237,11 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Name
                     sourceData.TableName = Sch.BilledAssn.TableName
-                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Active_Date)
+                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Item_Number_or_Name)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Type
                     sourceData.TableName = Sch.BilledAssn.TableName
-                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Billed_Assignment_Status)
+                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Item_Type)
                     sourceData.EnumType = GetType(DTO.Table.BilledAssignment.ItemType)
 
 
@@ -1253,7 +1253,7 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Serial_Number
                     sourceData.TableName = Sch.EquipItem.TableName
-                    sourceData.FieldName = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_Spec_GUID)
+                    sourceData.FieldName = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Serial_Number)
 
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.One_Time_Cost_Per_Item
@@ -1266,7 +1266,7 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Type
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_GUID)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID)
                     sourceData.RelatedLookupTableName = Sch.EquipType.TableName
                     sourceData.RelatedDisplayField = Sch.EquipType.Fn(Common.Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type)
 
@@ -1276,11 +1276,11 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Name
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Manufacturer_GUID)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Part_Name)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Number
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Model_GUID)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Part_Number)
 
                 Case Else
                     ThrowSpecialValueNotDefined("Equipment and Services", cellValue)
@@ -1321,7 +1321,7 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Equipment_Or_Service_Name
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Speed_Class)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_or_Service_Name)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Total_One_Time_Cost
                     sourceData.TableName = Sch.DynamicAssnEquip.ViewName
@@ -1338,11 +1338,11 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Name
                     sourceData.TableName = Sch.BilledAssn.TableName
-                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Active_Date)
+                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Item_Number_or_Name)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Related_Configured_Item_Type
                     sourceData.TableName = Sch.BilledAssn.TableName
-                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Billed_Assignment_Status)
+                    sourceData.FieldName = Sch.BilledAssn.Fn(Common.Schema.BilledAssignment.Fields.Item_Type)
                     sourceData.EnumType = GetType(DTO.Table.BilledAssignment.ItemType)
 
 
@@ -1354,7 +1354,7 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Serial_Number
                     sourceData.TableName = Sch.EquipItem.TableName
-                    sourceData.FieldName = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Equipment_Spec_GUID)
+                    sourceData.FieldName = Sch.EquipItem.Fn(Common.Schema.EquipmentServiceItem.Fields.Serial_Number)
 
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.One_Time_Cost_Per_Item
@@ -1367,7 +1367,7 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Type
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Service_Type_GUID)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.EquipmentServiceTypeGUID)
                     sourceData.RelatedLookupTableName = Sch.EquipType.TableName
                     sourceData.RelatedDisplayField = Sch.EquipType.Fn(Common.Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type)
 
@@ -1377,11 +1377,11 @@ Namespace CustomReport.Instance.WorkOrder
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Name
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Manufacturer_GUID)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Part_Name)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialEquipmentAndServiceFields.Part_Number
                     sourceData.TableName = Sch.Equipment.TableName
-                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Equipment_Model_GUID)
+                    sourceData.FieldName = Sch.Equipment.Fn(Common.Schema.EquipmentServiceMain.Fields.Part_Number)
 
                 Case Else
                     ThrowSpecialValueNotDefined("Dynamic Equipment and Services", cellValue)
