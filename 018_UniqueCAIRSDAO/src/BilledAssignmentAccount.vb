@@ -571,7 +571,7 @@ Public Class BilledAssignmentAccount
 
     ''' <summary>
     ''' For imports (when ImportExternalData.IsCaller is present), shows BilledAssignmentGuid as a
-    ''' dropdown and adds a ChargeType column from the BilledAssignment schema, with its enum
+    ''' dropdown and adds an Item_Type column from the BilledAssignment schema, with its enum
     ''' dropdown.
     ''' </summary>
     Protected Overrides Sub DoInsertBegin(ByVal p_modelState As Utilities.ModelState)
@@ -583,7 +583,7 @@ Public Class BilledAssignmentAccount
 
         MyBase.DoInsertBegin(p_modelState)
 
-        ' IsCaller-specific columns: BilledAssignment.ChargeType and BilledAssignmentAccounts.BilledAssignmentGuid
+        ' IsCaller-specific columns: BilledAssignment.Item_Type and BilledAssignmentAccounts.BilledAssignmentGuid
 
         If p_modelState.HashTable.Contains("ImportExternalData.IsCaller") Then
             ' Get the table reference
@@ -595,7 +595,7 @@ Public Class BilledAssignmentAccount
 
             ' Build the new column for the dropdown
             Display.Properties.ColumnVisible(dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)), True) = True
-            dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)).Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(Schema.BilledAssignment.Fields.BilledAssignmentGuid, False))
+            dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False)).Caption = StringManip.FormatVariableNameForDisplay(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False))
             Display.Properties.ColumnIsDropdown(dt.Columns(scmBask.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False))) = True
 
             ' This dropdown table is added with columns only; no rows are filled here.
@@ -605,16 +605,16 @@ Public Class BilledAssignmentAccount
             DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Add(dropdownTable)
 
             ' Build the new column for the dropdown
-            dt.Columns.Add(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
-            referenceColumn = dt.Columns(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
-            referenceColumn.Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
+            dt.Columns.Add(scmBAS.Fn(Schema.BilledAssignment.Fields.Item_Type, False))
+            referenceColumn = dt.Columns(scmBAS.Fn(Schema.BilledAssignment.Fields.Item_Type, False))
+            referenceColumn.Caption = StringManip.FormatVariableNameForDisplay(scmBAS.Fn(Schema.BilledAssignment.Fields.Item_Type, False))
             ' Each imported row must then supply a charge type.
             referenceColumn.AllowDBNull = False
             referenceColumn = Nothing
 
-            Display.Properties.ColumnIsDropdown(dt.Columns(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False))) = True
+            Display.Properties.ColumnIsDropdown(dt.Columns(scmBAS.Fn(Schema.BilledAssignment.Fields.Item_Type, False))) = True
             Dim ddMadge As New DropdownHelper
-            DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Add(ddMadge.BuildEnumDropdown(scmBAS.Fn(Schema.BilledAssignment.Fields.ChargeType, False), GetType(DTO.Table.BilledAssignment.ItemType)))
+            DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables.Add(ddMadge.BuildEnumDropdown(scmBAS.Fn(Schema.BilledAssignment.Fields.Item_Type, False), GetType(DTO.Table.BilledAssignment.ItemType)))
 
             ' Free these resources.
             dt = Nothing
@@ -628,8 +628,8 @@ Public Class BilledAssignmentAccount
 
         Dim ds As DataSet = DirectCast(p_modelState.HashTable("DataSet"), DataSet)
         Dim billAssnSchema As New Schema.BilledAssignment
-        ' Remove the bas.chargetype column
-        If ds.Tables(0).Columns.Contains(billAssnSchema.Fn(Schema.BilledAssignment.Fields.ChargeType, False)) Then ds.Tables(0).Columns.Remove(billAssnSchema.Fn(Schema.BilledAssignment.Fields.ChargeType, False))
+        ' Remove the bas.Item_Type column
+        If ds.Tables(0).Columns.Contains(billAssnSchema.Fn(Schema.BilledAssignment.Fields.Item_Type, False)) Then ds.Tables(0).Columns.Remove(billAssnSchema.Fn(Schema.BilledAssignment.Fields.Item_Type, False))
         ds = Nothing
 
         MyBase.DoInsert(p_modelState)
@@ -812,14 +812,14 @@ Public Class BilledAssignmentAccount
         Dim circuitValue = circuitSch.Fn(Schema.Circuit.Fields.CircuitGuid, False)
 
         booCmd.AddRawSQLText("SELECT ")
-        booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentAccountGuid, False) & ",")
+        booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.GUID, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGuid, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.ChargeType, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.SiteGuid, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.SubscriberGuid, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.OrganizationGuid, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.BillingAccountGuid, False) & ",")
-        booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.Call_Date, False) & ",")
+        booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date, False) & ",")
         booCmd.AddRawSQLText(accountSchema.TableName & "." & accountSchema.Fn(BilledAssignmentAccounts.Fields.PercentOneTimeCharge, False))
 
         booCmd.AddRawSQLText(" FROM " & accountSchema.TableName)
@@ -1025,7 +1025,7 @@ Public Class BilledAssignmentAccount
         For Each column As DataColumn In listTable.Columns
             Select Case column.ColumnName
                 Case BilledAssignmentAccounts.Fields.ChargeType.ToString,
-                     BilledAssignmentAccounts.Fields.Call_Date.ToString
+                     BilledAssignmentAccounts.Fields.Billing_Start_Date.ToString
                     Display.Properties.ColumnVisible(column, True) = True
                 Case Else
                     Display.Properties.ColumnVisible(column, True) = False
@@ -1036,7 +1036,7 @@ Public Class BilledAssignmentAccount
 
     ''' <summary>
     ''' Deletes rows that match the row before them in every schema column except
-    ''' BilledAssignmentAccountGuid. The first row of each identical group is kept, and each later
+    ''' GUID. The first row of each identical group is kept, and each later
     ''' copy is deleted along with its account associations.
     ''' </summary>
     Friend Sub RemoveDuplicateAccountManagement(p_modelState As Utilities.ModelState, p_userPrivs As Common.Privileges)
@@ -1056,7 +1056,7 @@ Public Class BilledAssignmentAccount
                 DbPause.CheckPauseOrShutdown()
                 ' The guid column is left out of the sort because it differs on every row and
                 ' would keep duplicates apart.
-                If item.NameInView = bilAssnAcctSchema.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentAccountGuid, False) Then
+                If item.NameInView = bilAssnAcctSchema.Fn(BilledAssignmentAccounts.Fields.GUID, False) Then
                     'do not add the guid column
                 Else
                     columnHash.Add(item.NameInView)
@@ -1080,7 +1080,7 @@ Public Class BilledAssignmentAccount
                     Dim values(fieldCount) As Object
                     ' Holds the previous row; before the first row it holds only Nothing.
                     Dim compare(fieldCount) As Object
-                    Dim assnGuidOrdinal = reader.GetOrdinal(bilAssnAcctSchema.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentAccountGuid, False))
+                    Dim assnGuidOrdinal = reader.GetOrdinal(bilAssnAcctSchema.Fn(BilledAssignmentAccounts.Fields.GUID, False))
                     Do
                         DbPause.CheckPauseOrShutdown()
                         reader.GetValues(values)
@@ -1129,7 +1129,7 @@ Public Class BilledAssignmentAccount
                 booCmd.AddRawSQLText(" WHERE ")
                 ' Guid.Empty only creates the parameter. The loop sets the real guid into
                 ' Parameters(0) before each execution and reuses this one command.
-                booCmd.AddSQLExpression(bilAssnAcctSchema.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentAccountGuid, False), "=", Guid.Empty, DbType.Guid)
+                booCmd.AddSQLExpression(bilAssnAcctSchema.Fn(BilledAssignmentAccounts.Fields.GUID, False), "=", Guid.Empty, DbType.Guid)
 
                 Using deleteCmd = booCmd.BuildDbCommand(True)
                     For Each accountManagementGuid As Guid In listAccountManagement

@@ -528,7 +528,7 @@ Partial Public Class DAOBase
         End If
 
         Dim BillingEndDate As DateTime = DateTime.Now
-        dtBilledAssignment.Rows(0)(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingEndDate)) = BillingEndDate
+        dtBilledAssignment.Rows(0)(schBillAssn.Fn(Schema.BilledAssignment.Fields.Delete_Date)) = BillingEndDate
         daoHelper.UpdateDataTable(dtBilledAssignment, cmdSelBillAssn)
 
     End Sub
@@ -551,7 +551,7 @@ Partial Public Class DAOBase
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(schBillAssn.Fn(Schema.BilledAssignment.Fields.GUID), "=", billedAssignmentGuid, DbType.Guid)
         builder.AddRawSQLText(" AND NOT ")
-        builder.AddSQLExpression(schBillAssn.Fn(Schema.BilledAssignment.Fields.ItemType), "=", DTO.Table.BilledAssignment.ItemType.Switch, DbType.Byte)
+        builder.AddSQLExpression(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", DTO.Table.BilledAssignment.ItemType.Switch, DbType.Byte)
 
         Return builder.BuildDbCommand(True)
     End Function
@@ -569,7 +569,7 @@ Partial Public Class DAOBase
         Dim dtBilledAssignmentAccounts As DataTable = daoHelper.FillDataTable(cmdSelBilledAcct, schBilledAcct.TableName, False)
         If dtBilledAssignmentAccounts.Rows.Count = 0 Then Exit Sub
 
-        Dim dateColName As String = schBilledAcct.Fn(BilledAssignmentAccounts.Fields.BillingEndDate)
+        Dim dateColName As String = schBilledAcct.Fn(BilledAssignmentAccounts.Fields.Billing_End_Date)
         For Each drBilledAcct As DataRow In dtBilledAssignmentAccounts.Rows
             If drBilledAcct.IsNull(dateColName) = False Then Continue For
             drBilledAcct(dateColName) = billingEndDate
@@ -650,9 +650,9 @@ Partial Public Class DAOBase
         Dim drBilledAssignment As DataRow = dtBilledAssignment.Rows(0)
 
         'If a change is found proceed to adjust billed assignment records.
-        Dim oldBasName As String = drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Name)).ToString
+        Dim oldBasName As String = drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)).ToString
         Dim billedAssignmentSiteGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID)))
-        Dim billedAssignmentParentGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid)))
+        Dim billedAssignmentParentGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentGUID)))
 
         Dim blnChangeDetected As Boolean = False
         If oldBasName <> data.PrimaryName Then blnChangeDetected = True
@@ -666,7 +666,7 @@ Partial Public Class DAOBase
             ChangeExistingBASWithNewName(dtBAS, data.PrimaryName)
         Else
             AdjustBilledAssignmentRecordsForSet(oldBasName, data.PrimaryName, billedAssignmentParentGUID, p_modelState, dtBilledAssignment, dtBAS)
-            drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Name)) = data.PrimaryName
+            drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)) = data.PrimaryName
             If data.SiteGUID <> Guid.Empty Then
                 drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID)) = data.SiteGUID
             End If
@@ -686,7 +686,7 @@ Partial Public Class DAOBase
 
     Private Sub ChangeExistingBASWithNewName(dtBAS As DataTable, newName As String)
 
-        Dim fnName As String = schAssnBill.Fn(Schema.BilledAssignment.Fields.Name)
+        Dim fnName As String = schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
 
         For Each drBAS As DataRow In dtBAS.Rows
             drBAS(fnName) = newName
@@ -710,16 +710,16 @@ Partial Public Class DAOBase
         Dim builder As New DAOHelper.DAOCommandBuilder(daohlper)
         builder.AddRawSQLText("SELECT * FROM " & schBilledAssn.TableName)
         builder.AddRawSQLText(" WHERE ((")
-        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Name), "=", oldAssnName, DbType.String)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), "=", oldAssnName, DbType.String)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid), "=", parentBilledAssignmentGUID, DbType.Guid)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.ParentGUID), "=", parentBilledAssignmentGUID, DbType.Guid)
         builder.AddRawSQLText(") OR (")
-        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Name), "=", oldAssnName, DbType.String)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), "=", oldAssnName, DbType.String)
         builder.AddRawSQLText(" AND ")
         builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.GUID), "=", parentBilledAssignmentGUID, DbType.Guid)
         builder.AddRawSQLText("))")
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.BillingEndDate), " IS ", DBNull.Value, DbType.Date)
+        builder.AddSQLExpression(schBilledAssn.Fn(Schema.BilledAssignment.Fields.Delete_Date), " IS ", DBNull.Value, DbType.Date)
         Dim ds As DataSet = daohlper.DB.ExecuteDataSet(builder.BuildDbCommand(True))
         Return ds.Tables(0)
 
@@ -732,18 +732,18 @@ Partial Public Class DAOBase
         Dim verifyVal As Object
         If dtBAS.Rows.Count = 2 Then
             For Each drBilledAssignment As DataRow In dtBAS.Rows
-                verifyVal = drBilledAssignment.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name))
-                If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid))) = parentBilledAssignmentGUID Then
+                verifyVal = drBilledAssignment.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name))
+                If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID))) = parentBilledAssignmentGUID Then
                     If verifyVal IsNot Nothing AndAlso verifyVal.ToString <> "" Then
 
-                        newVal = CInt(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType)))
+                        newVal = CInt(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type)))
 
                     End If
                 End If
                 If GuidHelper.ObjectToGuid(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID))) = parentBilledAssignmentGUID Then
                     If verifyVal IsNot Nothing AndAlso verifyVal.ToString <> "" Then
 
-                        oldVal = CInt(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType)))
+                        oldVal = CInt(drBilledAssignment(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type)))
                     End If
 
                 End If
@@ -768,30 +768,30 @@ Partial Public Class DAOBase
             Dim rowBillAssn As DataRow = dtBilledAssignment.Rows(0)
             builder.AddRawSQLText("INSERT INTO " & schAssnBill.TableName)
             builder.AddRawSQLText("(" & schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemGUID) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingStartDate) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingEndDate) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Install_Date) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Delete_Date) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate) & ")")
             builder.AddRawSQLText(" VALUES (")
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID), newGuidAssignment, DbType.Guid)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid), parentBilledAssignmentGUID, DbType.Guid)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID), parentBilledAssignmentGUID, DbType.Guid)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name), oldAssnName, DbType.String)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), oldAssnName, DbType.String)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType)), DbType.Byte)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type)), DbType.Byte)
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemGUID), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemGUID)), DbType.Guid)
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID)), DbType.Guid)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingStartDate), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingStartDate)), DbType.DateTime)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Install_Date), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Install_Date)), DbType.DateTime)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingEndDate), DateTime.Now, DbType.Date)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Delete_Date), DateTime.Now, DbType.Date)
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate)), DbType.DateTime)
             builder.AddRawSQLText(")")
@@ -800,7 +800,7 @@ Partial Public Class DAOBase
                 Throw New Exception("No Billed Assignment record inserted.")
             End If
             builder.Reset()
-            dtBillAssn.Rows(0)(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name)) = newAssnName
+            dtBillAssn.Rows(0)(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)) = newAssnName
         Else
             Dim billedAssignmentType As DTO.Table.BilledAssignment.ItemType = Nothing
             If p_modelState.HashTable.Contains(Schema.BilledAssignment.Fields.ItemType.ToString) Then
@@ -808,18 +808,18 @@ Partial Public Class DAOBase
             End If
             builder.AddRawSQLText("INSERT INTO " & schAssnBill.TableName)
             builder.AddRawSQLText("(" & schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name) & ",")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate))
             builder.AddRawSQLText(") VALUES (")
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID), newGuidAssignment, DbType.Guid)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid), parentBilledAssignmentGUID, DbType.Guid)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID), parentBilledAssignmentGUID, DbType.Guid)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Name), newAssnName, DbType.String)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), newAssnName, DbType.String)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemType), billedAssignmentType, DbType.Byte)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type), billedAssignmentType, DbType.Byte)
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate), DateTime.Now, DbType.Date)
             builder.AddRawSQLText(")")
@@ -884,7 +884,7 @@ Partial Public Class DAOBase
                 dsMain = New DataSet
                 dsMain.Tables.Add(dtResult)
 
-                fnPrimaryField = BAS.Fn(Schema.BilledAssignment.Fields.Name)
+                fnPrimaryField = BAS.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
 
                 data.ParentBilledAssignmentGuid = DirectCast(dsMain.Tables(0).Rows(0).Item(BAS.Fn(Schema.BilledAssignment.Fields.GUID)), Guid)
             Else
@@ -952,7 +952,7 @@ Partial Public Class DAOBase
                 Dim dtResult As DataTable = daoHlpr.FillDataTable(cmd, BAS.TableName)
                 ds = New DataSet
                 ds.Tables.Add(dtResult)
-                fnPrimaryField = BAS.Fn(Schema.BilledAssignment.Fields.Name)
+                fnPrimaryField = BAS.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)
             Else
                 fnPrimaryField = String.Empty
             End If
@@ -996,7 +996,7 @@ Partial Public Class DAOBase
 
 
         If primaryData.ParentBilledAssignmentGuid <> Guid.Empty Then
-            dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentBilledAssignmentGuid)) = primaryData.ParentBilledAssignmentGuid
+            dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentGUID)) = primaryData.ParentBilledAssignmentGuid
         End If
 
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.GUID)) = BillAssnGUID
@@ -1009,10 +1009,10 @@ Partial Public Class DAOBase
             primaryName = dropdownMask.ApplyMask(primaryName, dropdownMask.TranslateMask("NUMBER", Nothing, Nothing))
         End If
 
-        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Name)) = primaryName
-        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.ItemType)) = schAssoc.AssignmentType
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)) = primaryName
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Type)) = schAssoc.AssignmentType
         Dim nowTime As DateTime? = DateTime.Now
-        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingStartDate)) = nowTime
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Install_Date)) = nowTime
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate)) = nowTime
         dt.Rows.Add(dr)
 

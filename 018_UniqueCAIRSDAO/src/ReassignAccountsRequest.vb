@@ -323,7 +323,7 @@ Public Class ReassignAccountsRequest
         ' The two end-date conditions are alternatives to each other and are combined with the
         ' assignment match.
         Dim sgDate As New Search.Group(Search.SearchOperator.Or)
-        Dim accountBillingEnd As String = schBilledAssignmentAssetsHistory.Fn(BilledAssignmentAccounts.Fields.BillingEndDate)
+        Dim accountBillingEnd As String = schBilledAssignmentAssetsHistory.Fn(BilledAssignmentAccounts.Fields.Billing_End_Date)
         sgDate.AddItemToSearch(New Search.Item(accountBillingEnd, " IS ", DBNull.Value, System.Data.DbType.Date))
         sgDate.AddItemToSearch(New Search.Item(accountBillingEnd, ">=", myPassInfo.BulkValues.NewBillingStartDate, System.Data.DbType.Date))
         sg.AddGroupToSearch(sgDate)
