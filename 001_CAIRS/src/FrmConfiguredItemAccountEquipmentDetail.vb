@@ -16,7 +16,7 @@ Public Class FrmConfiguredItemAccountEquipmentDetail
     End Sub
 
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
-        Dim enteredItemType As BT.ItemType = CType(CByte(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Type.ToString, True, False)), BT.ItemType)
+        Dim enteredItemType As BT.ItemType = CType(CByte(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Item_Type.ToString, True, False)), BT.ItemType)
 
         If (UseAccountManagement(enteredItemType)) Then
             If enteredItemType = BT.ItemType.Call Then
@@ -210,11 +210,11 @@ Public Class FrmConfiguredItemAccountEquipmentDetail
     End Function
 
     ''' <summary>
-    ''' This handler serves the non-enhanced path and reads the Number field. The enhanced path uses
+    ''' This handler serves the non-enhanced path and reads the Item_Number_or_Name field. The enhanced path uses
     ''' ItemNumberorName instead.
     ''' </summary>
     Private Sub cntAccountsForCalls_BeforeLoadCallAccounts(ByVal sender As Object, ByVal e As BeforeLoadCallAccountsEventArgs) Handles cntAccountsForCalls.BeforeLoadCallAccounts
-        Dim dirnum As String = CStr(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Number.ToString, True, False))
+        Dim dirnum As String = CStr(Me.CurrentFieldValue(Unique.CAIRS.Common.Schema.BilledAssignment.Fields.Item_Number_or_Name.ToString, True, False))
         e.LstNumbersToLoad.Add(New Unique.CAIRS.Common.Helpers.DTOBasic.Billing.CalledNumberAppearanceInfo() With _
                                {.DirectoryNumber = dirnum, _
                                 .IsPrimaryListing = True})

@@ -58,10 +58,10 @@ Public Class FrmConfiguredItemAccountEquipmentMain
     Private Sub LoadConfiguredItemRelatedRecordGuid()
         ' The item type is read from the current detail row as a byte. Trouble tickets are looked
         ' up by name through a pick list instead of by a record GUID.
-        Dim itemType As BilledAssignmentTable.ItemType = CType(CByte(m_frmDetails.CurrentFieldValue(BilledAssignment.Fields.ItemType.ToString, True, False)), BilledAssignmentTable.ItemType)
+        Dim itemType As BilledAssignmentTable.ItemType = CType(CByte(m_frmDetails.CurrentFieldValue(BilledAssignment.Fields.Item_Type.ToString, True, False)), BilledAssignmentTable.ItemType)
         If itemType = BilledAssignmentTable.ItemType.CallNumber Then
             Dim pickList As New FrmCallNumberRelatedRecordPickListMain()
-            pickList.ShowForm(m_frmDetails.CurrentFieldValue(BilledAssignment.Fields.Name.ToString, True, False).ToString())
+            pickList.ShowForm(m_frmDetails.CurrentFieldValue(BilledAssignment.Fields.Item_Number_or_Name.ToString, True, False).ToString())
         Else
             ' Every other type needs a server lookup to turn the assignment GUID into the GUID of
             ' the related record.

@@ -325,14 +325,14 @@ Partial Class BillExecution
             newCmd.AddFromClause()
             newCmd.AddRawSQLText(ADOMod.SQLLeftOuterJoin(billedAssignmentSchema.TableName, billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, False), BAAccounts.TableName, BAAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID, False), True))
             newCmd.AddWhereClause()
-            newCmd.AddSQLExpression(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.ParentBilledAssignmentGUID, False), "=", billAssnGuid, DbType.Guid)
+            newCmd.AddSQLExpression(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.ParentGUID, False), "=", billAssnGuid, DbType.Guid)
 
             newCmd.AddGroupByClause()
             newCmd.AddRawSQLText(billedAssignmentSchema.Fn(Common.Schema.BilledAssignment.Fields.GUID, True))
 
             newCmd.AddHavingClause()
             newCmd.AddRawSQLText("(COUNT(")
-            newCmd.AddRawSQLText(BAAccounts.Fn(BilledAssignmentAccounts.Fields.ID, True))
+            newCmd.AddRawSQLText(BAAccounts.Fn(BilledAssignmentAccounts.Fields.GUID, True))
             newCmd.AddRawSQLText(") = ")
             newCmd.AddSQLParameter("CountIsZero", 0, DbType.Int32)
             newCmd.AddRawSQLText(")")

@@ -337,7 +337,7 @@ Public Class BillingCustomerCode
             sqlBuilder.AddSetClause()
             ' The value given here is replaced on every Update call. The returned position is
             ' where Update writes the new customer code.
-            m_posCodeGuid = sqlBuilder.AddSQLExpression(schema.Fn(Common.Schema.BilledAssignment.Fields.Customer_Code_GUID, False), "=", Guid.Empty, DbType.Guid).Value
+            m_posCodeGuid = sqlBuilder.AddSQLExpression(schema.Fn(Common.Schema.BilledAssignment.Fields.CustomerCodeGUID, False), "=", Guid.Empty, DbType.Guid).Value
 
 
             sqlBuilder.AddWhereClause()

@@ -276,15 +276,12 @@ Partial Public Class BilledAssignment
     Public Enum Fields
         Item_Number_or_Name
         Item_Type
-        Type
         ItemCode
-        Number
         CustomerCodeGUID
         GuidBilledNameOrNumber
         PhoneListType
         DeleteFlag
         ItemType
-        Name
         AssnType
         GUID
         ParentGUID
@@ -292,9 +289,7 @@ Partial Public Class BilledAssignment
         DELETE_DATE
         SiteGUID
         BillingEndDate
-        ParentBilledAssignmentGuid
         ItemGUID
-        BillingStartDate
         BillingLastUpdate
         BilledAssignmentParentGUID
         BasType
