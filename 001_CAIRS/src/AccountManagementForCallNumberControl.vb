@@ -743,14 +743,14 @@ Public Class AccountManagementForCallNumberControl
                 ' The copied row's charge type is always CallNumberGeneral, whatever chargeType
                 ' was passed.
                 newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.ChargeType, False)) = CByte(Unique.DTO.Table.BilledAssignmentAccounts.ChargeType.Call_Charges)
-                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Site_GUID, False)) = item.SiteGUID
-                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.BillingAccount_GUID, False)) = item.BillingAccountGUID
-                If item.OrganizationGUID <> Guid.Empty Then newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Organization_GUID, False)) = item.OrganizationGUID
-                If item.SubscriberGUID <> Guid.Empty Then newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Subscriber_GUID, False)) = item.SubscriberGUID
+                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.SiteGUID, False)) = item.SiteGUID
+                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.BillingAccountGUID, False)) = item.BillingAccountGUID
+                If item.OrganizationGUID <> Guid.Empty Then newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.OrganizationGUID, False)) = item.OrganizationGUID
+                If item.SubscriberGUID <> Guid.Empty Then newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.SubscriberGUID, False)) = item.SubscriberGUID
 
-                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.StartDate, False)) = tmpDtStart
+                newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Billing_Start_Date, False)) = tmpDtStart
                 If tmpDtend.HasValue Then
-                    newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.EndDate, False)) = tmpDtend.Value
+                    newRow.Value(helpAccount.SchemaRef.Fn(Unique.CAIRS.Common.Schema.BilledAssignmentAccounts.Fields.Billing_End_Date, False)) = tmpDtend.Value
                 End If
                 newRow.ViewRow.EndEdit()
             End If

@@ -382,10 +382,10 @@ Public Class AccountStatusManagement : Inherits DAOBase
     Private Sub UpdateAccountStatus__CloseAccount_BilledAssignmentAccounts(ByVal statusDTO As Table.AccountStatusManagement.DTOBasic)
         Dim backDateStartDate As Date = statusDTO.DateRequested.Date
         Dim schema As New Common.Schema.BilledAssignmentAccounts
-        Dim searchItem As New Utilities.Search.SearchItem(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.billing_account_guid), Utilities.Search.Operative.Equal, statusDTO.BillingAccountGUID)
+        Dim searchItem As New Utilities.Search.SearchItem(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.BillingAccountGUID), Utilities.Search.Operative.Equal, statusDTO.BillingAccountGUID)
         Dim dt As DataTable = DoSelectWithoutDisplay(schema.TableName, searchItem)
-        Dim endOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.end_date)).Ordinal
-        Dim startOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.start_date)).Ordinal
+        Dim endOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Billing_End_Date)).Ordinal
+        Dim startOrdinal As Integer = dt.Columns.Item(schema.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Billing_Start_Date)).Ordinal
         Dim thisEndDate As Date
         Dim thisStartDate As Date
         Dim spanChanged As Boolean = False

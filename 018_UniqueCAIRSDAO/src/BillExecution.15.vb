@@ -249,12 +249,12 @@ Partial Friend Class BillExecution
             m_reader = reader
             m_schAsnAccount = New Schema.BilledAssignmentAccounts
             m_posGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.GUID))
-            m_posBilledAssignmentGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.BilledAssignment_GUID))
-            m_posChargeType = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.charge_type))
-            m_posSiteGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.site_GUID))
-            m_posSubscriberGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.subscriber_GUID))
-            m_posOrganizationGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.organization_GUID))
-            m_posBillingAccountGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.billing_account_GUID))
+            m_posBilledAssignmentGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.BilledAssignmentGUID))
+            m_posChargeType = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.ChargeType))
+            m_posSiteGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.SiteGUID))
+            m_posSubscriberGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.SubscriberGUID))
+            m_posOrganizationGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.OrganizationGUID))
+            m_posBillingAccountGUID = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.BillingAccountGUID))
             m_posBillingStartDate = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.billing_start_date))
             m_posBillingEndDate = m_reader.GetOrdinal(m_schAsnAccount.Fn(Schema.BilledAssignmentAccounts.Fields.billing_end_date))
 

@@ -236,8 +236,8 @@ Friend Partial Class BillExecution
 
                 If Not fromDate.HasValue Then
                     Dim schBilledAssignmentAccounts As New BilledAssignmentAccounts
-                    Dim fromDateCol As String = schBilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.AssignedFromDate, False)
-                    Dim bacGUIDCol As String = schBilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BACAccountGUIDFK, False)
+                    Dim fromDateCol As String = schBilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date, False)
+                    Dim bacGUIDCol As String = schBilledAssignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID, False)
                     Dim sql As New DAOHelper.DAOCommandBuilder(myDAO)
 
                     ' TOP 1 with ascending ORDER BY yields the earliest date for this account.

@@ -221,7 +221,7 @@ Partial Friend Class BillExecution
             Return defaultStart
         Else
             schAssignAccounts = New BilledAssignmentAccounts
-            fnStartDate = schAssignAccounts.Fn(BilledAssignmentAccounts.Fields.StartDate)
+            fnStartDate = schAssignAccounts.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date)
             helper = New DAOHelper(Nothing, Nothing, Nothing)
             cmdBuilder = New DAOHelper.DAOCommandBuilder(helper)
             cmdBuilder.AddRawSQLText("SELECT TOP 1 ")

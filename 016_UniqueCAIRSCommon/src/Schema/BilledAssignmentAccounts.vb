@@ -239,10 +239,6 @@ Namespace Schema
           THRU_DATE
           ChangeType
           EndDate
-          Site_GUID
-          BillingAccount_GUID
-          Organization_GUID
-          Subscriber_GUID
           StartDate
           ActiveStartDate
           AccountGUID
@@ -252,24 +248,14 @@ Namespace Schema
           ActiveEndDate
           ChargeTypeByte
           BilledAssignmentFK
-          billing_account_guid
-          end_date
-          start_date
-          BillingEndDate
           BilledAssignAcctId
           BillingAcctGuid
           DtcBilledAccountState
           DtcBilledAccountActivityStartDt
           DtcBilledAccountActivityEndDt
-          BilledAssignment_GUID
-          charge_type
-          Call_Date
-          BilledAssignmentAccountGuid
           PercentOneTimeCharge
           ItemAssociatedGuid
           ItemAssociatedType
-          AssignedFromDate
-          BACAccountGUIDFK
           BilledAssAcctsAssBAGuid
           BilledAssAcctsAssBillAfterGuid
           BilledAssAcctsAssEntityGuid
@@ -279,7 +265,6 @@ Namespace Schema
           AccountUseType
           sGuid
           Billed_Assignment_GUID
-          Org_Data_GUID
           Acct_Remarks_1
           Acct_Remarks_2
       End Enum

@@ -1110,23 +1110,23 @@ Namespace CustomReport.Instance.WorkOrder
                     sourceData.HasData = False
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Charge_Type
-                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Charge_Type)
+                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.ChargeType)
                     sourceData.EnumType = GetType(DTO.Table.BilledAssignmentAccounts.ChargeType)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Site
-                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Site_GUID)
+                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.SiteGUID)
                     relationship.Site(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Subscriber
-                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Subscriber_GUID)
+                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.SubscriberGUID)
                     relationship.Subscriber(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Organization
-                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Org_Data_GUID)
+                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.OrganizationGUID)
                     relationship.Organization(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Account
-                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.Billing_Account_GUID)
+                    sourceData.FieldName = Sch.AcctManagement.Fn(Common.Schema.BilledAssignmentAccounts.Fields.BillingAccountGUID)
                     relationship.Account(sourceData)
 
                 Case Dropdown.SpecialValueDropdownManager.SpecialAccountManagementFields.Billing_Start_Date
