@@ -263,17 +263,17 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 		Dim drNewBilled As DataRow = dtTempBilled.NewRow()
 		Dim billedGuid As Guid = Guid.NewGuid
 		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID, False)) = billedGuid
-		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.AssignmentName, False)) = objAssignName
+		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name, False)) = objAssignName
 		' CByte throws OverflowException if the assignment type's value is above 255.
-		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.AssignmentType, False)) = CByte(schAssoc.AssignmentType)
+		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Item_Type, False)) = CByte(schAssoc.AssignmentType)
 		' This stores the install date as a short date string in the current culture, so the
 		' time of day is dropped.
-		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.InstallDate, False)) = installDate.ToShortDateString
+		drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.Install_Date, False)) = installDate.ToShortDateString
 
 		' Values are copied as they are, so a DBNull site or parent in the source row is
 		' stored as DBNull.
 		If posSiteGuid > -1 Then drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.SiteGUID, False)) = drMissing.Item(posSiteGuid)
-		If posParentBASGuid > -1 Then drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.GUID_Component_Parent, False)) = drMissing.Item(posParentBASGuid)
+		If posParentBASGuid > -1 Then drNewBilled.Item(schBilledAssignment.Fn(Schema.BilledAssignment.Fields.ParentGUID, False)) = drMissing.Item(posParentBASGuid)
 
 		dtTempBilled.Rows.Add(drNewBilled)
 		' The billed row is saved before the association row, because the association stores

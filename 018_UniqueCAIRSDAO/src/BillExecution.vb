@@ -160,10 +160,10 @@ Partial Friend Class BillExecution
             ' Only set-type billed assignments are repaired. The item type is sent as Int16.
             sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Type), "=", ItemType.Number, DbType.Int16)
             sqlBuilder.AddRawSQLText(" AND (")
-            sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number), " IS ", DBNull.Value, DbType.String)
+            sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), " IS ", DBNull.Value, DbType.String)
             sqlBuilder.AddRawSQLText(" OR ")
             ' Blank covers empty and space-only values, in addition to the IS NULL test above.
-            sqlBuilder.AddRawSQLText("LTRIM(" & baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number) & ") = ''")
+            sqlBuilder.AddRawSQLText("LTRIM(" & baSchema.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name) & ") = ''")
             sqlBuilder.AddRawSQLText(" )")
             Using baSetCmd As DbCommand = sqlBuilder.BuildDbCommand(True)
                 Using masterConn As DbConnection = parentDAO.DB.CreateConnection
@@ -196,13 +196,13 @@ Partial Friend Class BillExecution
         sqlBuilder.AddRawSQLText(" FROM ")
         sqlBuilder.AddRawSQLText(baSchema.TableName)
         sqlBuilder.AddRawSQLText(" WHERE ")
-        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Parent_GUID), "=", setBASGuid, DbType.Guid)
+        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.ParentGUID), "=", setBASGuid, DbType.Guid)
 
-        ' Sorting by UniqueCreatedDate descending makes row 0 the most recently created child, so
+        ' Sorting by Install_Date descending makes row 0 the most recently created child, so
         ' that child's directory number is the one copied onto the set.
         sqlBuilder.AddRawSQLText(" ORDER BY ")
 
-        sqlBuilder.AddRawSQLText(baSchema.Fn(Schema.BilledAssignment.Fields.UniqueCreatedDate))
+        sqlBuilder.AddRawSQLText(baSchema.Fn(Schema.BilledAssignment.Fields.Install_Date))
         sqlBuilder.AddRawSQLText(" DESC ")
 
         Dim baDT As DataTable = helperDAO.FillDataTable(sqlBuilder.BuildDbCommand(True), baSchema.TableName, False, False)
@@ -210,7 +210,7 @@ Partial Friend Class BillExecution
             ' A DBNull directory number becomes an empty string here, so the caller skips the
             ' update. Only an exactly empty string is skipped; a space-only number is returned and
             ' written.
-            Return baDT.Rows(0)(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number)).ToString()
+            Return baDT.Rows(0)(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)).ToString()
         Else
             Return String.Empty
         End If
@@ -222,7 +222,7 @@ Partial Friend Class BillExecution
         sqlBuilder.AddRawSQLText("UPDATE ")
         sqlBuilder.AddRawSQLText(baSchema.TableName)
         sqlBuilder.AddRawSQLText(" SET ")
-        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Directory_Number), "=", directoryNumber, DbType.String)
+        sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), "=", directoryNumber, DbType.String)
         sqlBuilder.AddRawSQLText(" WHERE ")
         sqlBuilder.AddSQLExpression(baSchema.Fn(Schema.BilledAssignment.Fields.GUID), "=", setBASGuid, DbType.Guid)
 

@@ -157,7 +157,7 @@ Partial Public Class SwitchSync
     ' The name test is wrapped in its own brackets so it stays a single term next to the
     ' ParentGuid condition.
     sb.AddRawSQLText(" AND (")
-    sb.AddSQLExpression(tb.Fn(tb.Fields.AssignmentName), "=", assignmentName, DbType.String)
+    sb.AddSQLExpression(tb.Fn(tb.Fields.Item_Number_or_Name), "=", assignmentName, DbType.String)
     sb.AddRawSQLText(" )")
     Return sb.BuildDbCommand(True)
   End Function

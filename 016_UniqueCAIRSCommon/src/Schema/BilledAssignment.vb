@@ -293,7 +293,6 @@ Partial Public Class BilledAssignment
         BillingLastUpdate
         BilledAssignmentParentGUID
         BasType
-        InstallDate
         DeleteDate
         Customer_Code_GUID
         Number_Or_Name
@@ -304,9 +303,6 @@ Partial Public Class BilledAssignment
         BilledAssignmentGuid
         BillingTypeGUID
         ToDate
-        Directory_Number
-        Parent_GUID
-        UniqueCreatedDate
         AssignType
         BilledAsignment_GUID
         DevName
@@ -319,9 +315,6 @@ Partial Public Class BilledAssignment
         SubscriberGuid
         BilledAssignmentProcessTypeID
         PrimaryKey
-        AssignmentName
-        AssignmentType
-        GUID_Component_Parent
         Delete_Flag
         End_Date
         Last_Billed_Date
