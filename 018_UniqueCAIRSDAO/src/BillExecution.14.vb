@@ -101,20 +101,20 @@ Partial Class BillExecution
                 insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.GUID),
                                 Guid.NewGuid, DbType.Guid)
 
-                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.EquipmentAssignmentGUID),
+                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.EquipmentServiceAssignedItemGUID),
                                 itemGuid, DbType.Guid)
 
-                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.BillingHistoryGUID),
+                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID),
                                 newBillRecord.Guid, DbType.Guid)
 
-                ' A reimbursable charge puts its whole cost in the IsChargeReimbursable column and
-                ' 0 in UnitCost; otherwise it is the reverse. Example: a cost of 25 stores
-                ' UnitCost 0 and IsChargeReimbursable 25 when reimbursable, or UnitCost 25 and
-                ' IsChargeReimbursable 0 when not.
-                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.UnitCost),
+                ' A reimbursable charge puts its whole cost in the Mission_Funded_One_Time_Charge column
+                ' and 0 in One_Time_Charge; otherwise it is the reverse. Example: a cost of 25 stores
+                ' One_Time_Charge 0 and Mission_Funded_One_Time_Charge 25 when reimbursable, or
+                ' One_Time_Charge 25 and Mission_Funded_One_Time_Charge 0 when not.
+                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.One_Time_Charge),
                                 If(isReimbursable, 0, oneTimeCost), DbType.Decimal)
 
-                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.IsChargeReimbursable),
+                insert.AddField(schBillHistoryCharge.Fn(Common.Schema.EquipmentServiceBilledOneTime.Fields.Mission_Funded_One_Time_Charge),
                                 If(isReimbursable, oneTimeCost, 0), DbType.Decimal)
 
                 'adds the historical charge fields

@@ -275,7 +275,7 @@ Partial Class BillExecution
         msX.HashTable("SearchController_SearchGroup") = smSearchAssoc
         ' Rows are ordered by equipment type for the output file.
         Using drDetail = objDisplay.ExecuteReaderByUserPrivileges(msX, cn, "BilledAssignmentItemRecurring.ListDetails", _
-                                                       m_UserPrivs, smSearchAssoc, String.Format(" order by {0} ", schemaSource.Fn(Common.Schema.EquipmentServiceBilledRecurring.Fields.ItemEquipmentType, False)), True)
+                                                       m_UserPrivs, smSearchAssoc, String.Format(" order by {0} ", schemaSource.Fn(Common.Schema.EquipmentServiceBilledRecurring.Fields.Equipment_Or_Service_Type, False)), True)
 
 
             ' No matching rows means no RecurringCharges.txt file.

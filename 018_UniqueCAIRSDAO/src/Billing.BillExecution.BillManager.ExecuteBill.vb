@@ -299,15 +299,15 @@ Partial Friend Class BillExecution
                 ' than updating the first.
                 cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.GUID), Guid.NewGuid, DbType.Guid)
                 'Set item guid
-                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.ServiceBillableItemGUID), itemGuid, DbType.Guid)
+                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.EquipmentServiceAssignedItemGUID), itemGuid, DbType.Guid)
                 'Set histroy guid
-                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.AccountHistoryGUID), newBillRecord.Guid, DbType.Guid)
+                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.BilledHistoryGUID), newBillRecord.Guid, DbType.Guid)
                 'Set recurring cost
                 cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.Recurring_Charge), If(isReimbursable, 0D, recurringCost), DbType.Decimal)
                 cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.Mission_Funded_Recurring_Charge), If(isReimbursable, recurringCost, 0D), DbType.Decimal)
                 'Set billing dates
-                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.Billed_From_Date), billFromDate, DbType.Date)
-                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.Billed_To_Date), billToDate, DbType.Date)
+                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.Bill_From_Date), billFromDate, DbType.Date)
+                cmd.AddField(SVBR.Fn(EquipmentServiceBilledRecurring.Fields.Bill_To_Date), billToDate, DbType.Date)
                 'Add the account gui
                 If accountReader IsNot Nothing Then
                     ' The account GUID is written only when there is an account reader. Rows

@@ -795,10 +795,6 @@ Partial Public Class EquipmentServiceBilledOneTime
         ITEM_NBR_NAME
         BILL_DTTM
         ItemName
-        EquipmentAssignmentGUID
-        BillingHistoryGUID
-        UnitCost
-        IsChargeReimbursable
         BillingPeriodGUID
         AccountCode
         TelephoneNumber

@@ -651,11 +651,6 @@ Partial Public Class EquipmentServiceBilledRecurring
         Bill_To_Date
         ITEM_NBR_NAME
         BILL_STA_DT
-        ItemEquipmentType
-        ServiceBillableItemGUID
-        AccountHistoryGUID
-        Billed_From_Date
-        Billed_To_Date
         BilledAssignmentAccountGUID
         BillingHistoryGUID
         EquipmentServiceHistoryGUID
