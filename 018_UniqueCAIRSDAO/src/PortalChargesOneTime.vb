@@ -75,9 +75,9 @@ Public Class PortalChargesOneTime
         ' Binding: set column format
         Dim schema As New EquipmentServiceBilledOneTime()
 
-        ' Action date displays as a date, and the charge amount (named through FnChargeAmount,
+        ' The install date displays as a date, and the charge amount (named through FnChargeAmount,
         ' not the Fields enum) as currency.
-        Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.Fn(EquipmentServiceBilledOneTime.Fields.ActionDate))) = Binding.ADONet.Properties.DataFormat.ShortDate
+        Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.Fn(EquipmentServiceBilledOneTime.Fields.Install_Date))) = Binding.ADONet.Properties.DataFormat.ShortDate
         Display.Properties.ColumnDataFormat(dtEquip.Columns(schema.FnChargeAmount)) = Binding.ADONet.Properties.DataFormat.Currency
 
     End Sub
@@ -202,19 +202,19 @@ Public Class PortalChargesOneTime
         commandBuilder.AddRawSQLText("SELECT " & sc.Fn(EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID))
         commandBuilder.AddCommaToSQLText()
         ' Aliases use the detail display's field names, so the result binds to those columns.
-        commandBuilder.AddRawSQLText(sc.Fn(EquipmentServiceBilledOneTime.Fields.Description) & " AS " & PortalOneTimeChargeDetail.Fields.Description.ToString)
+        commandBuilder.AddRawSQLText(sc.Fn(EquipmentServiceBilledOneTime.Fields.Equipment_or_Service_Description) & " AS " & PortalOneTimeChargeDetail.Fields.Description.ToString)
         commandBuilder.AddCommaToSQLText()
         commandBuilder.AddRawSQLText(sc.FnChargeAmount & " AS " & PortalOneTimeChargeDetail.Fields.ItemCost.ToString)
         commandBuilder.AddCommaToSQLText()
         ' There is no comma before FROM; SUM is the last select column.
-        commandBuilder.AddRawSQLText("SUM(" & sc.Fn(EquipmentServiceBilledOneTime.Fields.ChargeQuantity) & ") AS " & PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString())
+        commandBuilder.AddRawSQLText("SUM(" & sc.Fn(EquipmentServiceBilledOneTime.Fields.Quantity) & ") AS " & PortalTCOOneTimeChargeSummary.Fields.TotalQuantity.ToString())
         commandBuilder.AddRawSQLText(" FROM " & sc.TableName & " WHERE ")
         commandBuilder.AddSQLExpression(sc.Fn(EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID), " = ", sc.Fn(EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID, False), billingPeriodGUID, Data.DbType.Guid)
         ' Every non-aggregated column selected above must be listed here, or the query fails.
         commandBuilder.AddRawSQLText(" GROUP BY ")
         commandBuilder.AddRawSQLText(sc.Fn(EquipmentServiceBilledOneTime.Fields.BillingPeriodGUID))
         commandBuilder.AddCommaToSQLText()
-        commandBuilder.AddRawSQLText(sc.Fn(EquipmentServiceBilledOneTime.Fields.Description))
+        commandBuilder.AddRawSQLText(sc.Fn(EquipmentServiceBilledOneTime.Fields.Equipment_or_Service_Description))
         commandBuilder.AddCommaToSQLText()
         commandBuilder.AddRawSQLText(sc.FnChargeAmount)
 

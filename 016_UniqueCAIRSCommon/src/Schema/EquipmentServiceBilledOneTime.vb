@@ -798,11 +798,8 @@ Partial Public Class EquipmentServiceBilledOneTime
         BillingPeriodGUID
         AccountCode
         TelephoneNumber
-        ActionDate
         RevUpgradeReimburseOneTimeCharge
         RevUpgradeMissionFundedOneTimeCharge
-        Description
-        ChargeQuantity
     End Enum
 End Class
 End Namespace
