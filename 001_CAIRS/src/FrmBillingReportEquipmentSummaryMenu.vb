@@ -132,8 +132,8 @@ Public Class FrmBillingReportEquipmentSummaryMenu
                 With m_myActions.DisplayList.SchemaRef
                     ' Groups by fiscal year first, then fiscal month, as one comma-joined string
                     ' of the two column names.
-                    Return .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.FiscalYr, False) _
-                            & "," & .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.FiscalMonth, False)
+                    Return .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.Fiscal_Year, False) _
+                            & "," & .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.Fiscal_Month, False)
                 End With
             Case Else
                 Return MyBase.ViewGroupRelatedColumn(viewGroupName)
@@ -159,12 +159,12 @@ Public Class FrmBillingReportEquipmentSummaryMenu
         With m_myActions.DisplayList.SchemaRef
             'Column Names 
             Dim flduniqueId As String = .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.EquipID, False)
-            Dim fldMonthlyTotal As String = .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.MonthlyTotal, False)
-            Dim fldOneTimeTotal As String = .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.OneTimeTotal, False)
+            Dim fldMonthlyTotal As String = .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.Total_Recurring_Charge, False)
+            Dim fldOneTimeTotal As String = .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.Total_One_Time_Charge, False)
 
             'Set Formats 
-            SetColumnFormat(ultraBand, .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.StartDate, False), "MMM dd")
-            SetColumnFormat(ultraBand, .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.EndDate, False), "MMM dd")
+            SetColumnFormat(ultraBand, .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.Billing_Period_Start_Date, False), "MMM dd")
+            SetColumnFormat(ultraBand, .Fn(Common.Schema.View.BillSummaryRecurringAndOneTimeCharges.Fields.Billing_Period_End_Date, False), "MMM dd")
 
 
             ' Clears the footer caption so the footer shows only the sums.

@@ -113,7 +113,7 @@ Public Class FrmCustomerCodeDetail
         ' Retrieve the data & fill the tree.
         Dim baRelatedNumbers As New BilledAssignment
         Dim sgRelatedNumbers As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
-        sgRelatedNumbers.AddItemToSearch(New Utilities.Search.Item(baRelatedNumbers.Fn(BilledAssignment.Fields.GuidBilledNameOrNumber, False), "=", detailRecordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+        sgRelatedNumbers.AddItemToSearch(New Utilities.Search.Item(baRelatedNumbers.Fn(BilledAssignment.Fields.CustomerCodeGUID, False), "=", detailRecordGuid, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
 
         Dim lstModelState As New List(Of Utilities.UniqueModelStateItem)
         lstModelState.Add(Utilities.UniqueModelStateItem.CreateForConstant("SearchController_SearchGroup", sgRelatedNumbers))
@@ -167,8 +167,8 @@ Public Class FrmCustomerCodeDetail
         Dim baByCustomerCode As New BilledAssignment
         Dim sgByCustomerCode As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
 
-        ' A row counts as unassigned when its GuidBilledNameOrNumber is null.
-        sgByCustomerCode.AddItemToSearch(Utilities.Search.Item.NewIsNullSearch(baByCustomerCode.Fn(BilledAssignment.Fields.GuidBilledNameOrNumber, False), True))
+        ' A row counts as unassigned when its CustomerCodeGUID is null.
+        sgByCustomerCode.AddItemToSearch(Utilities.Search.Item.NewIsNullSearch(baByCustomerCode.Fn(BilledAssignment.Fields.CustomerCodeGUID, False), True))
 
         Dim lstModelState As List(Of Utilities.UniqueModelStateItem)
         ' By default only the Building type is listed. "All types" replaces that with an OR of the
@@ -193,9 +193,9 @@ Public Class FrmCustomerCodeDetail
             sgByCustomerCode.AddGroupToSearch(sgPhoneTypes)
         End If
 
-        ' Rows with a DeleteFlag are hidden unless deleted items are requested.
+        ' Rows with a Delete_Date are hidden unless deleted items are requested.
         If Not ShouldSearchIncludeDeletedItems Then
-            sgByCustomerCode.AddItemToSearch(Utilities.Search.Item.NewIsNullSearch(baByCustomerCode.Fn(BilledAssignment.Fields.DeleteFlag, False), True))
+            sgByCustomerCode.AddItemToSearch(Utilities.Search.Item.NewIsNullSearch(baByCustomerCode.Fn(BilledAssignment.Fields.Delete_Date, False), True))
         End If
 
         ' Search stays disabled until AfterDataLoaded binds it to the newly created tree.

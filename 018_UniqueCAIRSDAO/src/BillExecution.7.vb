@@ -492,11 +492,11 @@ Partial Friend Class BillExecution
 
         Dim schView As New View.BillingCycleHistoryDetailList
         sFilter = New Utilities.Search.Item(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BillingCycleHistoryGUID), "=", historyGuid, DbType.Guid)
-        ' Only the detail GUID and the history GUID are selected. Their ordinals are passed so
+        ' Only the bill (billed history) GUID and the account GUID are selected. Their ordinals are passed so
         ' rows are read by position.
-        Dim dtView As DataTable = MyBase.DoSelectWithoutDisplay(schView.ViewName, sFilter, False, Nothing, 0, schView.Fn(View.BillingCycleHistoryDetailList.Fields.GUID) & "," & schView.Fn(View.BillingCycleHistoryDetailList.Fields.HistoryGUID), Nothing, False)
-        Dim dto As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.GUID)).Ordinal
-        Dim hgo As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.HistoryGUID)).Ordinal
+        Dim dtView As DataTable = MyBase.DoSelectWithoutDisplay(schView.ViewName, sFilter, False, Nothing, 0, schView.Fn(View.BillingCycleHistoryDetailList.Fields.BilledHistoryGUID) & "," & schView.Fn(View.BillingCycleHistoryDetailList.Fields.BillingAccountGUID), Nothing, False)
+        Dim dto As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BilledHistoryGUID)).Ordinal
+        Dim hgo As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BillingAccountGUID)).Ordinal
         DoRollbackFromDataTable(p_ModelState, dtView, dto, hgo)
 
         ' Even if the cycle history row is missing, the detail bills above have still been rolled

@@ -113,7 +113,7 @@ Public Class BillingCycleHistory
 
     Private Sub DoListBills(ByVal p_modelState As ModelState)
         Dim displayListBills As Common.Display.Keys.BillingCycleHistory.DisplayListBills = m_actionClass.DisplayListBills
-        DoList(p_modelState, displayListBills.DisplayKey, displayListBills.SchemaRef.Fn(Common.Schema.View.BillingCycleHistoryDetailList.Fields.BillCycleHistoryGuid), displayListBills.OrderByClause)
+        DoList(p_modelState, displayListBills.DisplayKey, displayListBills.SchemaRef.Fn(Common.Schema.View.BillingCycleHistoryDetailList.Fields.BillingCycleHistoryGUID), displayListBills.OrderByClause)
         displayListBills = Nothing
     End Sub
 

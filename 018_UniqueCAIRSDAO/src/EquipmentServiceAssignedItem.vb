@@ -738,11 +738,11 @@ Public Class EquipmentServiceAssignedItem
         Dim command = New DAOHelper.DAOCommandBuilder(helper)
 
         command.AddRawSQLText("SELECT ")
-        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.PrimaryKey))
+        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.GUID))
         command.AddCommaToSQLText()
-        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Name))
+        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Equipment_or_Service_ID))
         command.AddCommaToSQLText()
-        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.SerialNumber))
+        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Serial_Number))
         command.AddCommaToSQLText()
         command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.TotalQuantityAvailable))
         command.AddRawSQLText(" FROM ")
@@ -753,12 +753,12 @@ Public Class EquipmentServiceAssignedItem
         command.AddWhereClauseFromSearchGroup(myWhereClause, True)
 
         command.AddRawSQLText(" ORDER BY ")
-        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Name))
+        command.AddRawSQLText(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Equipment_or_Service_ID))
         Dim dtDropTable As DataTable = helper.FillDataTable(command.BuildDbCommand(True), schDropItem.ViewName, True, False)
         ' SerialNumber and TotalQuantityAvailable stay as extra columns next to ValueKEY and
         ' DataVALUE.
-        dtDropTable.Columns(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.PrimaryKey)).ColumnName = "ValueKEY"
-        dtDropTable.Columns(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Name)).ColumnName = "DataVALUE"
+        dtDropTable.Columns(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.GUID)).ColumnName = "ValueKEY"
+        dtDropTable.Columns(schDropItem.Fn(View.EquipmentServiceItemDropdown.Fields.Equipment_or_Service_ID)).ColumnName = "DataVALUE"
 
         Return dtDropTable
     End Function

@@ -166,13 +166,7 @@ Partial Public Class View
             Total_One_Time_Charge
             Total_Recurring_Charge
             Total_Quantity
-            FiscalYr
-            FiscalMonth
             EquipID
-            MonthlyTotal
-            OneTimeTotal
-            StartDate
-            EndDate
             MACSUM
             MACS
             UnbilledOneTime

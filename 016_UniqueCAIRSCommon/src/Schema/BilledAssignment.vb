@@ -280,7 +280,6 @@ Partial Public Class BilledAssignment
         CustomerCodeGUID
         GuidBilledNameOrNumber
         PhoneListType
-        DeleteFlag
         ItemType
         AssnType
         GUID

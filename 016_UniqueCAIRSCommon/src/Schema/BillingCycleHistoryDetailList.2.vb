@@ -120,9 +120,6 @@ Namespace Schema
 			    Total_Recurring_Charge
 			    Total_Call_Charge
 			    Total_Adjustment_Charge
-			    BillCycleHistoryGuid
-			    GUID
-			    HistoryGUID
 			End Enum
 		End Class
 

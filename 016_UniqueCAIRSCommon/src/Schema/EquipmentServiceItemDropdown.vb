@@ -120,9 +120,6 @@ Namespace Schema
             Serial_Number
             Property_Identifier
             BilledAssignmentGUID
-            PrimaryKey
-            Name
-            SerialNumber
             TotalQuantityAvailable
         End Enum
     End Class

@@ -709,13 +709,9 @@ Namespace Schema
                 Check_Number
                 SubscriberGUID
                 Fiscal_Year
-                PaidAccountNumber
                 ActivityDescription
                 StartDate
-                PaymentDate
-                AmountPaid
                 Interest
-                PaidSubscriberGUID
             End Enum
         End Class
         Partial Public Class PortalCallDetail
