@@ -573,11 +573,11 @@ Public Class BillingRun
             New Unique.CAIRS.Common.Display.Keys.BillingRun.DisplayListAggregateByRun, True)
     End Sub
     ''' <summary>
-    ''' Totals the Cost field of the run's aggregates through the summary query.
+    ''' Totals the Total_Amount field of the run's aggregates through the summary query.
     ''' </summary>
     Private Sub TotalSinglePeriodAggregate(ByVal p_modelState As Utilities.ModelState)
         Dim list As New CAIRS.Common.Display.Keys.BillingRun.DisplayListAggregateByRun
-        Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodAggregate.Fields.Cost)
+        Dim sumField As String = list.SchemaRef.Fn(Common.Schema.BillingPeriodAggregate.Fields.Total_Amount)
         LoadTotalFromSummary(p_modelState, list, sumField)
     End Sub
     Private Sub SelectAggregate(ByVal p_modelState As Utilities.ModelState)

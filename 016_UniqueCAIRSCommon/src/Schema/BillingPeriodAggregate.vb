@@ -243,7 +243,6 @@ Partial Public Class BillingPeriodAggregate
         Validated_Date
         Calculation_Logic
         CallcostLogic
-        Cost
         CostType
         BillingActionType
     End Enum
