@@ -276,15 +276,11 @@ Partial Public Class BilledAssignment
     Public Enum Fields
         Item_Number_or_Name
         Item_Type
-        Type
         ItemCode
-        Number
         CustomerCodeGUID
         GuidBilledNameOrNumber
         PhoneListType
-        DeleteFlag
         ItemType
-        Name
         AssnType
         GUID
         ParentGUID
@@ -292,13 +288,10 @@ Partial Public Class BilledAssignment
         DELETE_DATE
         SiteGUID
         BillingEndDate
-        ParentBilledAssignmentGuid
         ItemGUID
-        BillingStartDate
         BillingLastUpdate
         BilledAssignmentParentGUID
         BasType
-        InstallDate
         DeleteDate
         Customer_Code_GUID
         Number_Or_Name
@@ -309,9 +302,6 @@ Partial Public Class BilledAssignment
         BilledAssignmentGuid
         BillingTypeGUID
         ToDate
-        Directory_Number
-        Parent_GUID
-        UniqueCreatedDate
         AssignType
         BilledAsignment_GUID
         DevName
@@ -324,13 +314,8 @@ Partial Public Class BilledAssignment
         SubscriberGuid
         BilledAssignmentProcessTypeID
         PrimaryKey
-        AssignmentName
-        AssignmentType
-        GUID_Component_Parent
         Delete_Flag
         End_Date
-        Active_Date
-        Billed_Assignment_Status
         Last_Billed_Date
         BuildingGUID
     End Enum

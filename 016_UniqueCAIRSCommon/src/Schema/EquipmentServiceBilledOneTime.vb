@@ -795,18 +795,11 @@ Partial Public Class EquipmentServiceBilledOneTime
         ITEM_NBR_NAME
         BILL_DTTM
         ItemName
-        EquipmentAssignmentGUID
-        BillingHistoryGUID
-        UnitCost
-        IsChargeReimbursable
         BillingPeriodGUID
         AccountCode
         TelephoneNumber
-        ActionDate
         RevUpgradeReimburseOneTimeCharge
         RevUpgradeMissionFundedOneTimeCharge
-        Description
-        ChargeQuantity
     End Enum
 End Class
 End Namespace
