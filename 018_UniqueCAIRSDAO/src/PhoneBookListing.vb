@@ -175,15 +175,15 @@ Public Class PhoneBookListing
                     SearchByCriteria_Guid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SiteGuidNullable, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Phone_Book_Section_Text, False)
                     'For contains section, tokenization is not required. Cause it is not at begining and at anywhere the value can exists
-                    SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SectionLegacyLocation, False), value)
+                    SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Phone_Book_Section_Name, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.OrganizationGuid, False)
                     ' The organisation GUID works the same way: the organisation path is matched
-                    ' as a prefix of OrganizationDescription.
-                    SearchByCriteria_OrganizationGuid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.OrganizationDescription, False), value)
+                    ' as a prefix of Organization_Path.
+                    SearchByCriteria_OrganizationGuid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Organization_Path, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Organization_Text, False)
-                    SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.OrganizationDescription, False), value)
+                    SearchByCriteria_TextContains(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Organization_Path, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.Telephone_Number, False)
-                    SearchByCriteria_TextStartsWith(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Number, False), value)
+                    SearchByCriteria_TextStartsWith(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.Telephone_Number, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.SignificantNumber, False)
                     SearchByCriteria_Guid(mG, schemaCompact.Fn(Common.Schema.View.PhoneBookListingCompact.Fields.SignificantNumber, False), value)
                 Case schema.Fn(Common.Schema.PhoneBookSearchCriteria.Fields.IsTelephoneNumberPartialNumber, False)
@@ -444,8 +444,8 @@ Public Class PhoneBookListing
     End Function
 
     Private Sub DoListBySection(ByVal p_modelState As Unique.Utilities.ModelState)
-        ' Setting the parent field to SectionGuid ties this list to the section.
-        m_settings.ParentGuidFieldName = m_actionClass.DisplayListBySection.SchemaRef.Fn(Unique.CAIRS.Common.Schema.PhoneBookListing.Fields.SectionGuid, False)
+        ' Setting the parent field to PhoneBookSectionGUID ties this list to the section.
+        m_settings.ParentGuidFieldName = m_actionClass.DisplayListBySection.SchemaRef.Fn(Unique.CAIRS.Common.Schema.PhoneBookListing.Fields.PhoneBookSectionGUID, False)
         DoList(p_modelState, m_actionClass.DisplayListBySection, False)
     End Sub
 

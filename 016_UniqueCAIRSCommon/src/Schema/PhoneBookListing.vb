@@ -363,7 +363,6 @@ Partial Public Class PhoneBookListing
         SiteID
         PhoneBookSiteGUID
         RelatedEntityGUID
-        SectionGuid
     End Enum
 End Class
 End Namespace

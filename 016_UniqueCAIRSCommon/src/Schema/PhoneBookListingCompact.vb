@@ -271,9 +271,6 @@ Partial Public Class View
 		    Set_Misc_20
 		    SiteName
 		    SiteGuidNullable
-		    SectionLegacyLocation
-		    OrganizationDescription
-		    Number
 		    SignificantNumber
 		    IsPartialNumber
 		    DirectoryGuid
