@@ -394,7 +394,7 @@ Partial Friend Class BillExecution
             Dim org As New CAIRS.Common.Schema.OrgData
 
             Dim fnOrgName As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.Organization_Name)
-            Dim fnOrgLevel As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.LevelNum)
+            Dim fnOrgLevel As String = org.Fn(CAIRS.Common.Schema.OrgData.Fields.Organization_Level)
 
             bldr.AddRawSQLText("SELECT ")
             bldr.AddRawSQLText(fnOrgName)

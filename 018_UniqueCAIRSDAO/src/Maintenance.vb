@@ -459,8 +459,8 @@ Public Class Maintenance
 
     Private Sub DoOrganizationListAll(p_modelState As ModelState)
         Dim schOrgSearchView As New View.OrganizationSearch
-        Dim orgFilter As String = schOrgSearchView.Fn(View.OrganizationSearch.Fields.OrgData_strParent_Name)
-        Dim additionalSQL As String = " ORDER BY " & schOrgSearchView.Fn(View.OrganizationSearch.Fields.OrgData_bitLevel) & "," & schOrgSearchView.Fn(View.OrganizationSearch.Fields.OrgData_strName) & "," & schOrgSearchView.Fn(View.OrganizationSearch.Fields.OrgData_GUID)
+        Dim orgFilter As String = schOrgSearchView.Fn(View.OrganizationSearch.Fields.ParentGUID)
+        Dim additionalSQL As String = " ORDER BY " & schOrgSearchView.Fn(View.OrganizationSearch.Fields.Level_Number) & "," & schOrgSearchView.Fn(View.OrganizationSearch.Fields.Organization_Name) & "," & schOrgSearchView.Fn(View.OrganizationSearch.Fields.GUID)
         If p_modelState.HashTable.Contains("GUID") Then
             MyBase.DoList(p_modelState, "Organization.Search", orgFilter, additionalSQL)
         Else
@@ -501,11 +501,11 @@ Public Class Maintenance
         End If
 
 
-        Dim levelOrderFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_bitLevel)
-        Dim nameFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_strName)
-        Dim guidFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_GUID)
-        Dim parentFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_strParent_Name)
-        Dim statusFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_Status_Display_bitGUID)
+        Dim levelOrderFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.Level_Number)
+        Dim nameFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.Organization_Name)
+        Dim guidFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.GUID)
+        Dim parentFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.ParentGUID)
+        Dim statusFld As String = schOrgSearch.Fn(View.OrganizationSearch.Fields.Inactive)
 
         Dim dtOrgs As DataTable = DoOrganizationListBySelection_FillSelection(p_modelState, schOrgSearch, dbHelper)
 
@@ -523,9 +523,9 @@ Public Class Maintenance
             gnpCriteria = New Utilities.Search.Item(parentFld, "=", sqlParentGuid, DbType.Guid)
             searchGroup.AddItemToSearch(gnpCriteria)
 
-            Dim gpIDcolumn As Integer = dtOrgs.Columns(schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_GUID)).Ordinal
+            Dim gpIDcolumn As Integer = dtOrgs.Columns(schOrgSearch.Fn(View.OrganizationSearch.Fields.GUID)).Ordinal
             Dim levelColumn As Integer = dtOrgs.Columns(levelOrderFld).Ordinal
-            Dim levelNumberColumn As Integer = dtOrgs.Columns(schOrgSearch.Fn(View.OrganizationSearch.Fields.OrgData_Level)).Ordinal
+            Dim levelNumberColumn As Integer = dtOrgs.Columns(schOrgSearch.Fn(View.OrganizationSearch.Fields.Level_Number)).Ordinal
             Dim activeParent As DataRow
             activeParent = Nothing
             For Each dr As DataRow In dtOrgs.Rows
@@ -576,9 +576,9 @@ Public Class Maintenance
 
     Private Function DoOrganizationListBySelection_FillSelection(p_modelState As ModelState, schOrg As View.OrganizationSearch, helperDao As DAOHelper) As DataTable
         Dim primaryOrgGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("OrganizationManager_SelectedOrgGuid"))
-        Dim levelOrderFld As String = schOrg.Fn(View.OrganizationSearch.Fields.OrgData_bitLevel)
-        Dim nameFld As String = schOrg.Fn(View.OrganizationSearch.Fields.OrgData_strName)
-        Dim guidFld As String = schOrg.Fn(View.OrganizationSearch.Fields.OrgData_GUID)
+        Dim levelOrderFld As String = schOrg.Fn(View.OrganizationSearch.Fields.Level_Number)
+        Dim nameFld As String = schOrg.Fn(View.OrganizationSearch.Fields.Organization_Name)
+        Dim guidFld As String = schOrg.Fn(View.OrganizationSearch.Fields.GUID)
 
         Dim searchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
         searchGroup.AddItemToSearch(New Utilities.Search.Item(guidFld, "=", primaryOrgGuid, DbType.Guid))
@@ -589,7 +589,7 @@ Public Class Maintenance
         helperDaoHelperCommandBuilder.AddWhereClauseFromSearchGroup(searchGroup, True)
         Dim dbCmd As DbCommand = helperDaoHelperCommandBuilder.BuildDbCommand(True)
         Dim originalTable As DataTable = helperDao.FillDataTable(dbCmd, schOrg.ViewName, True, False)
-        Dim parentGuidColumn As Integer = originalTable.Columns(schOrg.Fn(View.OrganizationSearch.Fields.OrgData_strParent_Name)).Ordinal
+        Dim parentGuidColumn As Integer = originalTable.Columns(schOrg.Fn(View.OrganizationSearch.Fields.ParentGUID)).Ordinal
         Dim nextDataTable As DataTable = originalTable
         While primaryOrgGuid <> Global.System.Guid.Empty
             If nextDataTable.Rows.Count = 0 Then Exit While
@@ -619,7 +619,7 @@ Public Class Maintenance
     Private Sub DoListBySelection_GetLevels(ByVal p_modelState As ModelState, ByVal dbHelper As DAOHelper)
         Dim dbCmd As DbCommand
         Dim schOrgLevel As New Schema.OrgLevel
-        Dim lvlLevel As String = schOrgLevel.Fn(Schema.OrgLevel.Fields.Level)
+        Dim lvlLevel As String = schOrgLevel.Fn(Schema.OrgLevel.Fields.LevelNumber)
         Dim levelSqlCommandBuilder As New DAOHelper.DAOCommandBuilder(dbHelper)
         levelSqlCommandBuilder.AddRawSQLText("SELECT * ")
         levelSqlCommandBuilder.AddRawSQLText(" FROM ")

@@ -581,7 +581,7 @@ Public Class Subscribers : Inherits DAOBase
         Return _
             GetGenericManagerProfileLimitByPrivileges(resourceManagerGuid, _
                                                       OrgData.TableName, _
-                                                      OrgData.Fn(OrgData.Fields.OrgDataResourceManager), _
+                                                      OrgData.Fn(OrgData.Fields.ResourceManagerGUID), _
                                                       OrgData.Fn(OrgData.Fields.GUID))
 
     End Function

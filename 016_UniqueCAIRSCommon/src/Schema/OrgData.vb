@@ -236,8 +236,6 @@ Partial Public Class OrgData
         Level
         OrgData_Direction
         OrgLevelGUID
-        LevelNum
-        OrgDataResourceManager
         OrganizationGUID
         OrganizationName
         OrganizationLevel

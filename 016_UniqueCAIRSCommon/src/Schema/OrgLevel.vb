@@ -122,8 +122,6 @@ Partial Public Class OrgLevel
         LevelNumber
         LevelName
         ORG_LVL
-        Level
-        Name
         LevelGUID
     End Enum
 End Class

@@ -104,12 +104,6 @@ Partial Public Class View
 		    Parent_Level_Number
 		    Sort_Position
 		    Inactive
-		    OrgData_strParent_Name
-		    OrgData_bitLevel
-		    OrgData_strName
-		    OrgData_GUID
-		    OrgData_Status_Display_bitGUID
-		    OrgData_Level
 		End Enum
 	End Class
 
