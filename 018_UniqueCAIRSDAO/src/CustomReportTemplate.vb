@@ -161,17 +161,17 @@ Public Class CustomReportTemplate
 	Private Sub DoSelect_GetRelatedData_GetRows(p_modelState As utl.ModelState, templateGUID As Guid)
 		Dim s As New Common.Schema.CustomReportTemplateRow
 
-		MyBase.DoSelectWithoutDisplay(p_modelState, s, s.Fn(Common.Schema.CustomReportTemplateRow.Fields.RowCaption, False),
-		  True, String.Format(" ORDER BY {0},{1}", s.Fn(Schema.CustomReportTemplateRow.Fields.RowCaption, False),
-			  s.Fn(Schema.CustomReportTemplateRow.Fields.CallDrillBackField, False)), 0, "*", Nothing, False)
+		MyBase.DoSelectWithoutDisplay(p_modelState, s, s.Fn(Common.Schema.CustomReportTemplateRow.Fields.CustomReportTemplateGUID, False),
+		  True, String.Format(" ORDER BY {0},{1}", s.Fn(Schema.CustomReportTemplateRow.Fields.CustomReportTemplateGUID, False),
+			  s.Fn(Schema.CustomReportTemplateRow.Fields.Row_Index, False)), 0, "*", Nothing, False)
 
 	End Sub
 	Private Sub DoSelect_GetRelatedData_GetColumns(p_modelState As utl.ModelState, templateGUID As Guid)
 		Dim s As New Common.Schema.CustomReportTemplateColumn
 
-		MyBase.DoSelectWithoutDisplay(p_modelState, s, s.Fn(Common.Schema.CustomReportTemplateColumn.Fields.ColumnCaption, False),
-		  True, String.Format(" ORDER BY {0},{1}", s.Fn(Schema.CustomReportTemplateColumn.Fields.ColumnCaption, False),
-		  s.Fn(Schema.CustomReportTemplateColumn.Fields.Value, False)), 0, "*", Nothing, False)
+		MyBase.DoSelectWithoutDisplay(p_modelState, s, s.Fn(Common.Schema.CustomReportTemplateColumn.Fields.CustomReportTemplateGUID, False),
+		  True, String.Format(" ORDER BY {0},{1}", s.Fn(Schema.CustomReportTemplateColumn.Fields.CustomReportTemplateGUID, False),
+		  s.Fn(Schema.CustomReportTemplateColumn.Fields.Column_Index, False)), 0, "*", Nothing, False)
 
 
 	End Sub
@@ -203,7 +203,7 @@ Public Class CustomReportTemplate
 		' The name is checked for uniqueness only here, so copies and imports are checked but
 		' updates are not.
 		Using d As New DAOHelper(Nothing, Nothing, Nothing)
-			Dim fieldName As String = cct.SchemaRef.Fn(Common.Schema.CustomReportTemplateMain.Fields.ReportTemplateName, False)
+			Dim fieldName As String = cct.SchemaRef.Fn(Common.Schema.CustomReportTemplateMain.Fields.Report_Template_Name, False)
 			Dim reportName As String = cct.Values.ReportTemplateName
 			Dim item As New Unique.Utilities.Search.Item(fieldName, "=", reportName, DbType.String, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
 			Dim grp As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
@@ -409,7 +409,7 @@ Public Class CustomReportTemplate
 		Dim ds As DataSet = DirectCast(p_modelState.HashTable("SecondaryDataset"), DataSet)
 		Dim ctcTemplate As New Common.Schema.CustomReportTemplateCell
 		Dim ctcTable As DataTable = ds.Tables(ctcTemplate.TableName)
-		Dim colCustomFieldGuid As DataColumn = ctcTable.Columns(ctcTemplate.Fn(Common.Schema.CustomReportTemplateCell.Fields.WorkFlowCustomFieldGUID, False))
+		Dim colCustomFieldGuid As DataColumn = ctcTable.Columns(ctcTemplate.Fn(Common.Schema.CustomReportTemplateCell.Fields.WorkOrderCustomFieldGUID, False))
 		Dim invalidRowCount As Integer
 
 

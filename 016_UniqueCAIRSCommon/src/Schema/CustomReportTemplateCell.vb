@@ -421,7 +421,6 @@ Partial Public Class CustomReportTemplateCell
         Font_Italic
         Font_Underline
         Wrap_Text
-        WorkFlowCustomFieldGUID
         DataAggregateOption
         RelatedTableGUID
         RelatedFieldGUID

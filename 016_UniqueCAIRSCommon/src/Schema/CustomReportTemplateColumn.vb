@@ -183,8 +183,6 @@ Namespace Schema
           CustomReportTemplateGUID
           Column_Index
           Column_Width
-          ColumnCaption
-          Value
           ColumnIndex
       End Enum
   End Class

@@ -227,7 +227,6 @@ Namespace Schema
 		    Type
 		    Header_Last_First_Page
 		    Display_Option
-		    ReportTemplateName
 		End Enum
 		''' <summary>
 		''' The system a report template is for, stored in System_ID; the values of Unique.DTO.Table.CustomReportTemplateMain.SystemID.

@@ -242,8 +242,6 @@ Namespace Schema
           Row_Height
           Allow_Automatic_Shrinking
           Skip_If_No_Data
-          RowCaption
-          CallDrillBackField
           IsTotalRow
           RowIndex
       End Enum
