@@ -22,14 +22,14 @@ Public Class Hardware
         Dim helper As New DAOBaseHelper(m_actionClass, "Land Radio")
         helper.SourceSchema = hardwareSchema
         helper.BilledAssignmentAssocSchema = New CAIRS.Common.Schema.BilledAssignmentHardwareAssoc()
-        ' Billed assignments are linked through the unqualified Radio_ID column.
-        helper.BilledAssignmentPrimaryNameField = hardwareSchema.Fn(CAIRS.Common.Schema.Hardware.Fields.Radio_ID, False)
+        ' Billed assignments are linked through the unqualified Hardware_Identifier column.
+        helper.BilledAssignmentPrimaryNameField = hardwareSchema.Fn(CAIRS.Common.Schema.Hardware.Fields.Hardware_Identifier, False)
 
         With helper.Displays
             .InsertUpdate = "Hardware.InsertUpdate"
             .ListClass = New CAIRS.Common.Display.Keys.Hardware.DisplayList
         End With
-            helper.ComponentName = hardwareSchema.Fn(Schema.Hardware.Fields.Radio_ID, False)
+            helper.ComponentName = hardwareSchema.Fn(Schema.Hardware.Fields.Hardware_Identifier, False)
 
 
         Return helper
@@ -69,7 +69,7 @@ Public Class Hardware
         Dim workOrderSchema As New SchemaForNewWorkOrder
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
         commandBuilder = New DAOHelper.DAOCommandBuilder(helper)
-        ' Radio_ID is matched to Item_Number_or_Name, so a radio joins to assignments by its
+        ' Hardware_Identifier is matched to Item_Number_or_Name, so a radio joins to assignments by its
         ' ID text rather than by GUID. The LEFT JOIN still returns the radio when it has no
         ' active account, with null account columns. A radio with several matching accounts
         ' comes back once per account.
@@ -88,9 +88,9 @@ Public Class Hardware
                         ({25} IS NULL)) 
                     AS {26} ON {27} = {28}
                 WHERE {29} = '{30}'",
-        workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.HardwareGuid, True),
+        workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.GUID, True),
         workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.Equipment_Flag, True),
-        workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.Radio_ID, True),
+        workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.Hardware_Identifier, True),
         workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.Platform_Name, True),
         workOrderSchema.ActiveAccounts_AccountGuid, workOrderSchema.AccountGuid,
         workOrderSchema.ActiveAccounts_SubscriberGuid, workOrderSchema.LandRad.TableName,
@@ -109,9 +109,9 @@ Public Class Hardware
             workOrderSchema.BilledAssAccnt.Fn(Schema.BilledAssignmentAccounts.Fields.Start_Date, True),
             workOrderSchema.BilledAssAccnt.Fn(Schema.BilledAssignmentAccounts.Fields.End_Date, True),
             workOrderSchema.BilledAss.Fn(Schema.BilledAssignment.Fields.End_Date, True),
-            workOrderSchema.ActiveAccounts, workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.Radio_ID, True),
+            workOrderSchema.ActiveAccounts, workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.Hardware_Identifier, True),
             workOrderSchema.ActiveAccountsItem_Number_or_Name,
-            workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.HardwareGuid, True), Convert.ToString(p_modelState.HashTable("GUID")).Replace("'", "''")))
+            workOrderSchema.LandRad.Fn(Schema.Hardware.Fields.GUID, True), Convert.ToString(p_modelState.HashTable("GUID")).Replace("'", "''")))
 
         cmd = commandBuilder.BuildDbCommand(True)
         cmd.CommandTimeout = DisplayBuilder.CommandTimeout

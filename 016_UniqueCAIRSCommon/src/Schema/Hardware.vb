@@ -202,8 +202,6 @@ Partial Public Class Hardware
         HardwareKey
         DirectoryNumber
         Organization
-        Radio_ID
-        HardwareGuid
         Equipment_Flag
         Platform_Name
         Assigned_Org_GUID
