@@ -259,7 +259,7 @@ Public Class Circuit : Inherits DAOBase
             bySpecialManagerGuid = True
 
             If UserPrivileges.IsLimitedBySite Then
-                group.AddGroupToSearch(UserPrivileges.LimitBySiteAddSearch(vW_CircuitList.ViewName, vW_CircuitList.Fn(Common.Schema.Circuit.Fields.Site_Organization_MISC_Key)))
+                group.AddGroupToSearch(UserPrivileges.LimitBySiteAddSearch(vW_CircuitList.ViewName, vW_CircuitList.Fn(Common.Schema.Circuit.Fields.SiteGUID)))
 
             End If
 
@@ -269,7 +269,7 @@ Public Class Circuit : Inherits DAOBase
             End If
 
             If UserPrivileges.IsLimitedByOrg Then
-                group.AddGroupToSearch(UserPrivileges.LimitByOrgAddSearch(vW_CircuitList.ViewName, vW_CircuitList.Fn(Common.Schema.Circuit.Fields.Organization_GUID)))
+                group.AddGroupToSearch(UserPrivileges.LimitByOrgAddSearch(vW_CircuitList.ViewName, vW_CircuitList.Fn(Common.Schema.Circuit.Fields.OrganizationGUID)))
 
             End If
         Else
@@ -345,13 +345,13 @@ Public Class Circuit : Inherits DAOBase
             ' DirectCast needs a boxed Guid here. A string value throws InvalidCastException.
             siteGuid = DirectCast(modState.HashTable("Site_GUID"), Guid)
             daoCB.AddRawSQLText(" And ")
-            daoCB.AddSQLExpression(vW_CircuitList.Fn(Common.Schema.Circuit.Fields.Site_Organization_MISC_Key), "= ", siteGuid, DbType.Guid)
+            daoCB.AddSQLExpression(vW_CircuitList.Fn(Common.Schema.Circuit.Fields.SiteGUID), "= ", siteGuid, DbType.Guid)
         End If
 
         If modState.HashTable.Contains("OrgGUID") Then
             orgGuid = DirectCast(modState.HashTable("OrgGUID"), Guid)
             daoCB.AddRawSQLText(" And ")
-            daoCB.AddSQLExpression(vW_CircuitList.Fn(Common.Schema.Circuit.Fields.Organization_GUID), " = ", orgGuid, DbType.Guid)
+            daoCB.AddSQLExpression(vW_CircuitList.Fn(Common.Schema.Circuit.Fields.OrganizationGUID), " = ", orgGuid, DbType.Guid)
         End If
 
         If modState.HashTable.Contains("Building_GUID") Then
