@@ -624,8 +624,8 @@ Public Class Subscribers : Inherits DAOBase
         Return _
             GetGenericManagerProfileLimitByPrivileges(supervisingManagerGuid, _
                                                       SuperUserAcctAssoc.TableName, _
-                                                      SuperUserAcctAssoc.Fn(SupervisingManagerDirectAccountAssoc.Fields.UserGUID), _
-                                                      SuperUserAcctAssoc.Fn(SupervisingManagerDirectAccountAssoc.Fields.AcctGUID))
+                                                      SuperUserAcctAssoc.Fn(SupervisingManagerDirectAccountAssoc.Fields.SupervisingManagerGUID), _
+                                                      SuperUserAcctAssoc.Fn(SupervisingManagerDirectAccountAssoc.Fields.AccountGUID))
     End Function
 
     ''' <summary>

@@ -135,8 +135,6 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
         AccountGUID
         SupervisingManagerGUID
         GUID
-        UserGUID
-        AcctGUID
     End Enum
 End Class
 End Namespace
