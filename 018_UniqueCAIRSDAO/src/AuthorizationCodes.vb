@@ -328,9 +328,9 @@ Public Class AuthorizationCodes
                 dr(col.Ordinal) = drFrom(col.Ordinal)
             End If
         Next
-        dr(schDeleted.Fn(AuthorizationCodeDeleted.Fields.DeletedBy)) = Me.m_UserPrivs.UserName
-        ' DeletedOn uses local time from Now.
-        dr(schDeleted.Fn(AuthorizationCodeDeleted.Fields.DeletedOn)) = Now
+        dr(schDeleted.Fn(AuthorizationCodeDeleted.Fields.User_Name)) = Me.m_UserPrivs.UserName
+        ' Delete_Date takes local time from Now.
+        dr(schDeleted.Fn(AuthorizationCodeDeleted.Fields.Delete_Date)) = Now
         delDt.Rows.Add(dr)
         ' The base delete runs first, so the archive row is written only after the delete has
         ' returned.

@@ -142,8 +142,6 @@ Namespace Schema
             Withdraw_From_Switch
             User_Name
             Delete_Date
-            DeletedBy
-            DeletedOn
         End Enum
     End Class
 
