@@ -366,11 +366,11 @@ Public Class Switch
 
         Dim builderX As New DAOHelper.DAOCommandBuilder(daoHelper)
         ''Write the select list
-        builderX.AddRawSQLText("SELECT " & switchSchema.Fn(Schema.Switch.Fields.GUID, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Name, True) & "," & SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.SoftwareName, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Type, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Description, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SoftwareLoadGUID, True) & "," & switchSchema.Fn(Schema.Switch.Fields.User_Name, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Password, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SwitchLoginPrompt, True))
+        builderX.AddRawSQLText("SELECT " & switchSchema.Fn(Schema.Switch.Fields.GUID, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Name, True) & "," & SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.Software_Load, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Switch_Type, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Description, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SoftwareLoadGUID, True) & "," & switchSchema.Fn(Schema.Switch.Fields.User_Name, True) & "," & switchSchema.Fn(Schema.Switch.Fields.Password, True) & "," & switchSchema.Fn(Schema.Switch.Fields.SwitchLoginPrompt, True))
         builderX.AddRawSQLText(" FROM " & switchSchema.TableName & "  JOIN ")
         ' This is an inner join, so switches whose software load GUID matches no
         ' SwitchSoftwareLoad row are left out.
-        builderX.AddRawSQLText(SwitchSoftwareLoadSchema.TableName & " ON " & switchSchema.SQLJoin(Schema.Switch.Fields.SoftwareLoadGUID, "=", SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.SwitchSoftwareLoadGuid, True)))
+        builderX.AddRawSQLText(SwitchSoftwareLoadSchema.TableName & " ON " & switchSchema.SQLJoin(Schema.Switch.Fields.SoftwareLoadGUID, "=", SwitchSoftwareLoadSchema.Fn(Schema.SwitchSoftwareLoad.Fields.GUID, True)))
 
 
         Return builderX.BuildDbCommand

@@ -118,11 +118,8 @@ Partial Public Class SwitchSoftwareLoad
         GUID
         Switch_Type
         Software_Load
-        SoftwareName
-        SwitchSoftwareLoadGuid
         SSL_Type
         SSLSWGUID
-        SoftwareLoad
     End Enum
 
     ''' <summary>

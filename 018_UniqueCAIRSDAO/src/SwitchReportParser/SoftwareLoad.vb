@@ -36,10 +36,10 @@ Namespace SwitchReportParser
 
             'get software load
             _cmdBldr = New DAOHelper.DAOCommandBuilder(_helper)
-            _cmdBldr.AddRawSQLText("SELECT " & Common.Schema.SwitchSoftwareLoad.Fields.SoftwareLoad.ToString & _
+            _cmdBldr.AddRawSQLText("SELECT " & Common.Schema.SwitchSoftwareLoad.Fields.Software_Load.ToString & _
                                " FROM SwitchSoftwareLoad" & _
                                " WHERE ")
-            _cmdBldr.AddSQLExpression(Common.Schema.SwitchSoftwareLoad.Fields.switchSoftwareLoadGUID.ToString, "=", switchSoftwareLoadRoleFK, DbType.Guid)
+            _cmdBldr.AddSQLExpression(Common.Schema.SwitchSoftwareLoad.Fields.GUID.ToString, "=", switchSoftwareLoadRoleFK, DbType.Guid)
             ' ExecuteScalar returns the first column of the first row, so if several rows share
             ' the key, the first one returned wins.
             softwareLoad = _helper.DB.ExecuteScalar(_cmdBldr.BuildDbCommand)
