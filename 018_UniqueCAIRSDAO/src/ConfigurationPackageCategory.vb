@@ -49,9 +49,9 @@ Public Class ConfigurationPackageCategory
         Dim siteGUID As Guid = New Guid(modelState.HashTable("Site_GUID").ToString())
         ' Distinct collapses a category that appears on several packages into one row.
         cmdBuilder.AddRawSQLText("Select Distinct ")
-        cmdBuilder.addrawsqltext(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.CategoryGuid))
+        cmdBuilder.addrawsqltext(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.PackageCategoryGUID))
         cmdBuilder.addcommatoSQLtext()
-        cmdBuilder.addrawsqltext(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.ConfigurationPackageCategory))
+        cmdBuilder.addrawsqltext(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.Configuration_Package_Category))
 
         cmdBuilder.addrawsqltext(" FROM ")
         cmdBuilder.addrawsqltext(viewSchema.ViewName)
@@ -60,7 +60,7 @@ Public Class ConfigurationPackageCategory
         ' Only packages that are not configuration items.
         cmdBuilder.AddSQLExpression(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.IsConfigurationItem), "=", False, DbType.Boolean)
         cmdBuilder.AddRawSQLText(" AND ")
-        cmdBuilder.AddSQLExpression(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.PackageAction), "=", packAction, DbType.Int32)
+        cmdBuilder.AddSQLExpression(viewSchema.Fn(Schema.View.ConfigurationPackagesWithCategories.Fields.Package_Action), "=", packAction, DbType.Int32)
         ' The parentheses keep the site test as one condition; without them the OR would bypass
         ' the item and action filters. Packages with no site are included for every site.
         cmdBuilder.AddRawSQLText(" AND (")

@@ -474,10 +474,7 @@ Partial Public Class View
             Is_Private
             SiteGUID
             Configuration_Package_Category
-            CategoryGuid
-            ConfigurationPackageCategory
             IsConfigurationItem
-            PackageAction
         End Enum
     End Class
 
