@@ -42,7 +42,7 @@ Public Class CircuitAlternateName
 
 #End Region
     ''' <summary>
-    ''' Lists the names under one parent circuit, filtered by CircuitMainGUID, instead of
+    ''' Lists the names under one parent circuit, filtered by CircuitGUID, instead of
     ''' selecting a single record.
     ''' </summary>
     Protected Overrides Sub DoSelect(ByVal p_modelState As ModelState)
@@ -54,6 +54,6 @@ Public Class CircuitAlternateName
         ' The secondary sort is cleared so circuit name is not used. These changes apply to
         ' the instance settings, so later calls on this instance keep the new sort.
         m_settings.SecondarySortField = String.Empty
-        MyBase.DoList(p_modelState, "CircuitAlternateName.InsertUpdate", Schema.CircuitAlternateName.Fields.CircuitMainGUID.ToString, DoList_OrderByClause)
+        MyBase.DoList(p_modelState, "CircuitAlternateName.InsertUpdate", Schema.CircuitAlternateName.Fields.CircuitGUID.ToString, DoList_OrderByClause)
     End Sub
 End Class

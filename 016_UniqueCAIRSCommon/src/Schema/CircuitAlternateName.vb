@@ -89,7 +89,6 @@ Namespace Schema
             CircuitGUID
             Description
             AlternateCircuitNameType
-            CircuitMainGUID
             Alternate_Circuit_Name
         End Enum
     End Class
