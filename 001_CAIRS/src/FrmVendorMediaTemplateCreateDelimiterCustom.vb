@@ -131,11 +131,11 @@ Public Class FrmVendorMediaTemplateCreateDelimiterCustom
                 dr = dt.Rows(0)
             Else
                 dr = dt.NewRow()
-                dr.Item(m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportDelimeter.Fields.ImportDelimeterGUID, False)) = Guid.NewGuid()
+                dr.Item(m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportDelimeter.Fields.GUID, False)) = Guid.NewGuid()
             End If
 
-            dr.Item(m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportDelimeter.Fields.Name, False)) = delimiterName
-            dr.Item(m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportDelimeter.Fields.Delimeter, False)) = delimiterValue
+            dr.Item(m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportDelimeter.Fields.Delimiter_Name, False)) = delimiterName
+            dr.Item(m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.VendorMediaImportDelimeter.Fields.Value, False)) = delimiterValue
 
             ' Only a new row is Detached, so it is added once.
             If dr.RowState = DataRowState.Detached Then

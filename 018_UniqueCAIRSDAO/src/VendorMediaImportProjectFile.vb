@@ -594,7 +594,7 @@ Public Class VendorMediaImportProjectFile
     ''' </summary>
     Private Function GetExchangeRate(ByVal p_projectGUID As Guid) As Double
         Dim prjTable As New Schema.VendorMediaImportProject
-        Dim fldExchRate As String = prjTable.Fn(Schema.VendorMediaImportProject.Fields.UCEExchangeRateGUID)
+        Dim fldExchRate As String = prjTable.Fn(Schema.VendorMediaImportProject.Fields.ExchangeRateGUID)
         Dim itm As New Item("GUID", "=", p_projectGUID, DbType.Guid)
         Dim dt As DataTable = DoSelectWithoutDisplay(prjTable.TableName, itm, True)
         If dt.Rows.Count > 0 Then
@@ -621,7 +621,7 @@ Public Class VendorMediaImportProjectFile
         Dim daoman As CoreBase.Root.DAOCore.IDAOManager = CoreBase.Root.DAOCore.DAOFactory.CreateGeneralDAOManager(Nothing)
         With daoman.CreateCommandBuilder
             .AddSelectClause()
-            .AddRawSQLText(prjTable.Fn(Schema.VendorMediaImportProject.Fields.DefaultInstallDate))
+            .AddRawSQLText(prjTable.Fn(Schema.VendorMediaImportProject.Fields.Default_Install_Date))
             .AddFromClause()
             .AddRawSQLText(prjTable.TableName)
             .AddNoLock()
@@ -1937,7 +1937,7 @@ Public Class VendorMediaImportProjectFile
             Dim delimTable As New Schema.VendorMediaImportDelimeter
             Dim itm As New Item("GUID", "=", delimGUID, DbType.Guid)
             Dim dt As DataTable = DoSelectWithoutDisplay(delimTable.TableName, itm, True)
-            Dim fldDelim As String = delimTable.Fn(Schema.VendorMediaImportDelimeter.Fields.Delimeter)
+            Dim fldDelim As String = delimTable.Fn(Schema.VendorMediaImportDelimeter.Fields.Value)
             Return dt.Rows(0)(fldDelim).ToString
         Catch ex As Exception
             Return String.Empty

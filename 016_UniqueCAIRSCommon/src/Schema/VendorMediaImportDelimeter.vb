@@ -111,9 +111,6 @@ Namespace Schema
           GUID
           Delimiter_Name
           Value
-          ImportDelimeterGUID
-          Name
-          Delimeter
       End Enum
   End Class
 
