@@ -269,7 +269,7 @@ Public Class Building
             .AddRawSQLText(" FROM ")
             .AddRawSQLText(trmTable.TableName)
             .AddRawSQLText(" WHERE ")
-            .AddSQLExpression(trmTable.Fn(Schema.Terminal.Fields.MainBuildingGuid), "=", buildingGuid, DbType.Guid)
+            .AddSQLExpression(trmTable.Fn(Schema.Terminal.Fields.BuildingGUID), "=", buildingGuid, DbType.Guid)
 
             Using sqlCmd As Data.Common.DbCommand = .BuildDbCommand
 

@@ -51,7 +51,7 @@ Public Class ConnectionType
         Return RecordInUse(daoHelper,
                             deleteRecordGuid,
                             returnValue.TableName,
-                            returnValue.Fn(Common.Schema.ConnectionGroup.Fields.CONNECTION_TYPE_GUID))
+                            returnValue.Fn(Common.Schema.ConnectionGroup.Fields.ConnectionTypeGUID))
     End Function
 
 End Class

@@ -871,7 +871,7 @@ Friend Class Connectivity
         Dim dropName As String = DoSelect_FillCrossTerminal_TerminalDropdownName(schCrossTrnl)
         Dim schTerminal As New Schema.Terminal
 
-        Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schTerminal.Fn(Schema.Terminal.Fields.GUID, False), New String() {schTerminal.Fn(Schema.Terminal.Fields.TerminalName, False)}, schTerminal.TableName, True)
+        Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schTerminal.Fn(Schema.Terminal.Fields.GUID, False), New String() {schTerminal.Fn(Schema.Terminal.Fields.Terminal_Name, False)}, schTerminal.TableName, True)
 
         daoDropCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schTerminal.TableName, schTerminal.Fn(Schema.Terminal.Fields.GUID, False), schCrossTrnl.ViewName, schCrossTrnl.Fn(View.ConnectivityTerminalList.Fields.TerminalGUID), False, Nothing, False))
         daoDropCmd.AddRawSQLText(" WHERE ")
@@ -1017,7 +1017,7 @@ Friend Class Connectivity
         Dim dropName As String = DropDowns.DropDownTableName(schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionGroup))
         Dim schConnectionGroup As New Schema.ConnectionGroup()
 
-        Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schConnectionGroup.Fn(Schema.ConnectionGroup.Fields.GUID, False), New String() {schConnectionGroup.Fn(Schema.ConnectionGroup.Fields.ConnectionGroupName, False)}, schConnectionGroup.TableName, True)
+        Dim daoDropCmd As DAOHelper.DAOCommandBuilder = DropDowns.BuildGenericDropdownSelectSql(daoHelper, schConnectionGroup.Fn(Schema.ConnectionGroup.Fields.GUID, False), New String() {schConnectionGroup.Fn(Schema.ConnectionGroup.Fields.Connection_Name, False)}, schConnectionGroup.TableName, True)
 
         daoDropCmd.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schConnectionGroup.TableName, schConnectionGroup.Fn(Schema.ConnectionGroup.Fields.GUID, False), schCrossPath.ViewName, schCrossPath.Fn(View.ConnectivityPathList.Fields.ConnectionGroup), False, Nothing, False))
         daoDropCmd.AddRawSQLText(" WHERE ")

@@ -90,7 +90,7 @@ Public Class Terminal
        ' group is also added to the list, so the merge stops if the merge terminal itself holds
        ' the same group twice.
        If existingGroupGuids.Contains(groupGuid) Then
-         Dim connName As String = ExecuteScalarByRecord(helper, "ConnectionGroup", Schema.ConnectionGroup.Fields.Name.ToString, groupGuid, "GUID").ToString
+         Dim connName As String = ExecuteScalarByRecord(helper, "ConnectionGroup", Schema.ConnectionGroup.Fields.Connection_Name.ToString, groupGuid, "GUID").ToString
          Throw New UniqueException("The connection, " & connName & _
                                    " already exists in both terminals.  Before these connections are merged, one of these connections must be deleted.")
        Else

@@ -117,7 +117,7 @@ Public Class TerminalType
 
     Private Function TerminalTypeInUse(daoHelper As DAOHelper, deleteRecordGuid As Guid) As Boolean
         Dim schemaTerminal As New Common.Schema.Terminal
-        Return RecordInUse(daoHelper, deleteRecordGuid, schemaTerminal.TableName, schemaTerminal.Fn(Common.Schema.Terminal.Fields.REF_TerminalType))
+        Return RecordInUse(daoHelper, deleteRecordGuid, schemaTerminal.TableName, schemaTerminal.Fn(Common.Schema.Terminal.Fields.TerminalTypeGUID))
     End Function
 
 End Class
@@ -362,7 +362,7 @@ Public Class TerminalConnection
         cb.AddRawSQLText("SELECT ")
         cb.AddRawSQLText(schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID, True))
         cb.AddRawSQLText(",")
-        cb.AddRawSQLText(schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.Name, True))
+        cb.AddRawSQLText(schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.Connection_Name, True))
         cb.AddRawSQLText(" FROM ")
         cb.AddRawSQLText(Utilities.ADOMod.SQLInnerJoin(schemaCG.TableName, schemaCG.Fn(Common.Schema.ConnectionGroup.Fields.GUID),
                                                schemaTC.TableName, schemaTC.Fn(Common.Schema.TerminalConnection.Fields.ConnectionGroupGUID), True))

@@ -241,7 +241,6 @@ Partial Public Class ConnectionGroup
         Connection_Group_Description
         Name
         ConnectionName
-        CONNECTION_TYPE_GUID
         ID
         ConnectionGroup
         ConnectionGroupName

@@ -229,13 +229,11 @@ Partial Public Class Terminal
         TerminalName
         Name
         AddressName
-        REF_TerminalType
         Terminal
         Building
         ID
         Floor
         Room
-        MainBuildingGuid
         TerminalGUID
         BUI
         Terminal_Description
