@@ -114,7 +114,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 
 		cmdBuilder.AddRawSQLText("SELECT ")
 
-		cmdBuilder.AddRawSQLText(schSegment.Fn(Schema.Segment.Fields.PrimaryKey, True))
+		cmdBuilder.AddRawSQLText(schSegment.Fn(Schema.Segment.Fields.GUID, True))
 		cmdBuilder.AddCommaToSQLText()
 		cmdBuilder.AddRawSQLText(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, True))
 		cmdBuilder.AddCommaToSQLText()
@@ -123,10 +123,10 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 		cmdBuilder.AddRawSQLText(schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, True))
 
 		cmdBuilder.AddRawSQLText(" FROM ")
-		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.PrimaryKey, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLLeftOuterJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.GUID, False), schAssoc.TableName, schAssoc.RecordGuidFieldName, True, Nothing))
 		' Both joins are inner joins, so a segment is picked up only when its circuit already
 		' has a billed link. A segment appears once for each billed link its circuit has.
-		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.Circuit, False), schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), False, Nothing, False))
+		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.CircuitGUID, False), schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), False, Nothing, False))
 		cmdBuilder.AddRawSQLText(ADOMod.SQLInnerJoin(schCircuit.TableName, schCircuit.Fn(Schema.Circuit.Fields.GUID, False), schCircuitAssoc.TableName, schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.CircuitGUID, False), False, Nothing, False))
 
 		cmdBuilder.AddRawSQLText(" WHERE ")
@@ -136,7 +136,7 @@ ByVal p_modelState As ModelState, ByVal helperDAO As DAOHelper)
 			Dim dtMissing As DataTable = helperDAO.FillDataTable(cmd, schAssoc.TableName, False, False)
 			' The circuit's billed assignment GUID becomes the parent of the segment's new
 			' billed record, and the segment's site comes from its circuit.
-			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, False)).Ordinal, dtMissing.Columns.Item(schSegment.Fn(Schema.Segment.Fields.PrimaryKey, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, False)).Ordinal, dtMissing.Columns.Item(schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, False)).Ordinal)
+			AddMissingBilledHistoryRecords_AddMissingRecords(p_modelState, dtMissing, schAssoc, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.Circuit_Name, False)).Ordinal, dtMissing.Columns.Item(schSegment.Fn(Schema.Segment.Fields.GUID, False)).Ordinal, dtMissing.Columns.Item(schCircuit.Fn(Schema.Circuit.Fields.SiteGUID, False)).Ordinal, dtMissing.Columns.Item(schCircuitAssoc.Fn(Schema.BilledAssignmentCircuitAssoc.Fields.BilledAssignmentGUID, False)).Ordinal)
 		End Using
 
 	End Sub

@@ -185,8 +185,8 @@ Public Class ConnectionPath
 									Using segmentHelper As New DAOHelper(Nothing, Nothing, Nothing)
 										' Convert.ToString turns a missing circuit ID into an
 										' empty string.
-										assignmentListData.LocalCircuitID = Convert.ToString(ExecuteScalarByRecord(segmentHelper, schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.CircuitID, False), value, "GUID", False))
-										assignmentListData.CircuitGUID = ExecuteScalarByRecord(segmentHelper, schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.Guid_Circuit, False), value, "GUID", False)
+										assignmentListData.LocalCircuitID = Convert.ToString(ExecuteScalarByRecord(segmentHelper, schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.Local_Circuit_ID, False), value, "GUID", False))
+										assignmentListData.CircuitGUID = ExecuteScalarByRecord(segmentHelper, schSegment.TableName, schSegment.Fn(Schema.Segment.Fields.CircuitGUID, False), value, "GUID", False)
 									End Using
 								End If
 								Exit For

@@ -167,11 +167,7 @@ Partial Public Class Segment
         DB_Gain
         Name
         SegmentTitle
-        CircuitID
-        Guid_Circuit
         SegmentNumber
-        PrimaryKey
-        Circuit
         Organization_GUID
         Subscriber_GUID
         TCO_GUID

@@ -930,7 +930,7 @@ Friend Class WorkOrder
         ' Filtered to one circuit, so the ORDER BY on CircuitGUID then SegmentNumber yields
         ' segments in segment-number order. Only the report table's select fields are read.
         Dim srchItem As Search.Item = Search.Item.NewSearchByGuid(circuitGuid, Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID))
-        Dim dt As DataTable = Me.Base.DoSelectWithoutDisplay(Me.OrderReport.Sch.Segment.TableName, srchItem, False, " ORDER BY " & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID) & "," & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.SegmentNumber), 0, tblSegment.FieldsForSQLSelect)
+        Dim dt As DataTable = Me.Base.DoSelectWithoutDisplay(Me.OrderReport.Sch.Segment.TableName, srchItem, False, " ORDER BY " & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID) & "," & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.Segment_Number), 0, tblSegment.FieldsForSQLSelect)
         Return dt
     End Function
 
