@@ -640,7 +640,7 @@ Public Class ConfiguredSetButtonDetails
                 m_schViewPortsBySwitch = New Schema.View.PortsBySwitch
                 m_daoHelper = New DAOHelper(Nothing, Nothing, Nothing)
                 Dim cmdBuilderSelect As New DAOHelper.DAOCommandBuilder(m_daoHelper)
-                cmdBuilderSelect.AddRawSQLText("SELECT " & Me.SchViewPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.PortType) & " FROM " & m_schViewPortsBySwitch.ViewName & " WHERE ")
+                cmdBuilderSelect.AddRawSQLText("SELECT " & Me.SchViewPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.Card_Type) & " FROM " & m_schViewPortsBySwitch.ViewName & " WHERE ")
                 cmdBuilderSelect.AddSQLExpression(Me.SchViewPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.GUID), "=", Guid.Empty, DbType.Guid)
                 cmdBuilderSelect.AddRawSQLText(" AND ")
                 cmdBuilderSelect.AddSQLExpression(Me.SchViewPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.SwitchGUID), "=", Guid.Empty, DbType.Guid)

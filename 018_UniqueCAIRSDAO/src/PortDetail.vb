@@ -325,10 +325,10 @@ Public Class PortDetail
     Friend Shared Function GetPortType(ByVal portName As String, ByVal switchGuid As Guid, ByVal switchType As Integer, ByVal daoHelper As DAOHelper) As Integer
         Dim daoCB As DAOHelper.DAOCommandBuilder
         daoCB = New DAOHelper.DAOCommandBuilder(daoHelper)
-        daoCB.AddRawSQLText(String.Concat("SELECT ", SchemaLibrary.View.PortsBySwitch.Fields.PortGuid.ToString(), " FROM PortsBySwitch WHERE "))
+        daoCB.AddRawSQLText(String.Concat("SELECT ", SchemaLibrary.View.PortsBySwitch.Fields.GUID.ToString(), " FROM PortsBySwitch WHERE "))
         daoCB.AddSQLExpression(SchemaLibrary.View.PortsBySwitch.Fields.SwitchGuid.ToString(), "=", switchGuid, DbType.Guid)
         daoCB.AddRawSQLText(" AND ")
-        daoCB.AddSQLExpression(SchemaLibrary.View.PortsBySwitch.Fields.PortName.ToString(), "=", portName, DbType.String)
+        daoCB.AddSQLExpression(SchemaLibrary.View.PortsBySwitch.Fields.Port_Name.ToString(), "=", portName, DbType.String)
         Dim guidValue As Object = daoHelper.DB.ExecuteScalar(daoCB.BuildDbCommand(True))
         Dim portGuid As Guid
         If guidValue Is System.DBNull.Value OrElse guidValue Is Nothing Then portGuid = Guid.Empty Else portGuid = DirectCast(guidValue, Guid)
@@ -352,10 +352,10 @@ Public Class PortDetail
     Friend Shared Function GetPortType(ByVal portGuid As Guid, ByVal switchGuid As Guid, ByVal switchType As Integer, ByVal daoHelper As DAOHelper) As Integer
         Dim daoCB As DAOHelper.DAOCommandBuilder
         daoCB = New DAOHelper.DAOCommandBuilder(daoHelper)
-        daoCB.AddRawSQLText(String.Concat("SELECT ", SchemaLibrary.View.PortsBySwitch.Fields.CardType.ToString(), " FROM PortsBySwitch WHERE "))
+        daoCB.AddRawSQLText(String.Concat("SELECT ", SchemaLibrary.View.PortsBySwitch.Fields.Card_Type.ToString(), " FROM PortsBySwitch WHERE "))
         daoCB.AddSQLExpression(SchemaLibrary.View.PortsBySwitch.Fields.SwitchGuid.ToString(), "=", switchGuid, DbType.Guid)
         daoCB.AddRawSQLText(" AND ")
-        daoCB.AddSQLExpression(SchemaLibrary.View.PortsBySwitch.Fields.PortGuid.ToString(), "=", portGuid, DbType.Guid)
+        daoCB.AddSQLExpression(SchemaLibrary.View.PortsBySwitch.Fields.GUID.ToString(), "=", portGuid, DbType.Guid)
         Dim obj As Object = daoHelper.DB.ExecuteScalar(daoCB.BuildDbCommand(True))
         ' The result is -1 when no PortsBySwitch row matches the switch and port, or when its
         ' CardType is NULL.

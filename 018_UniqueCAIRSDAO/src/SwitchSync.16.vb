@@ -196,7 +196,7 @@ Partial Public Class SwitchSync
         ocb.AddRawSQLText(" WHERE ")
         ocb.AddSQLExpression(tblPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.SwitchGUID), "=", switchGUID, DbType.Guid)
         ocb.AddRawSQLText(" AND (")
-        ocb.AddSQLExpression(tblPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.PortName), "=", portName, DbType.String)
+        ocb.AddSQLExpression(tblPortsBySwitch.Fn(Schema.View.PortsBySwitch.Fields.Port_Name), "=", portName, DbType.String)
         ocb.AddRawSQLText(")")
 
         command = ocb.BuildDbCommand(True)

@@ -220,10 +220,6 @@ Namespace Schema
                 SwitchGUID
                 Start_Option
                 Bad
-                PortName
-                PortGuid
-                CardType
-                PortType
                 Port_Type_Order
             End Enum
         End Class
