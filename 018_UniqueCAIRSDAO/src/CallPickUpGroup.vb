@@ -107,7 +107,7 @@ Public Class CallPickUpGroup
         cmSB.AddRawSQLText(String.Concat("SELECT * FROM ", "CallPickUpLinkLEN", " WHERE "))
         ' The group GUID is sent as a typed parameter. Only fixed table and column names are
         ' raw SQL text.
-        cmSB.AddSQLExpression(schema.Fn(View.CallPickUpLinkLEN.Fields.CallPickUpGroupGUID, False), "=", callPickUpGroupGUID, DbType.Guid)
+        cmSB.AddSQLExpression(schema.Fn(View.CallPickUpLinkLEN.Fields.GUID, False), "=", callPickUpGroupGUID, DbType.Guid)
 
         Return cmSB.BuildDbCommand(True)
     End Function

@@ -114,7 +114,6 @@ Partial Public Class View
 		    SwitchGUID
 		    LogicalEndBeginning
 		    LogicalEndEnd
-		    CallPickUpGroupGUID
 		End Enum
 	End Class
 End Class
