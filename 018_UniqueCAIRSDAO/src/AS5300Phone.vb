@@ -106,7 +106,7 @@ Public Class AS5300Phone
         If p_modelstate.HashTable.ContainsKey("GUID") Then
             Dim _phonesetGuid As Guid = CType(p_modelstate.HashTable("GUID"), Guid)
             Dim sg As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.And)
-            sg.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.View.AS5300MenuList.Fields.As5300PhoneGuid.ToString, "=", _phonesetGuid, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+            sg.AddItemToSearch(New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.View.AS5300MenuList.Fields.GUID.ToString, "=", _phonesetGuid, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
             ' Hashtable.Add throws ArgumentException when the key exists, so a model that
             ' already carries a search group fails here rather than being overwritten.
             p_modelstate.HashTable.Add("SearchController_SearchGroup", sg)

@@ -205,7 +205,6 @@ Partial Public Class View
             Publishing
             Number
             SchemaEligibilityPhoneNumber
-            DirectoryNumber
         End Enum
     End Class
     Partial Public Class CiscoMenuListPrimary

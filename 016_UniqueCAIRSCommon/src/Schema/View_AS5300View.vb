@@ -385,8 +385,6 @@ Namespace Schema
             TelephoneNumber
             extension
             Set_Number
-            As5300PhoneGuid
-            UserDirectoryNumber
         End Enum
     End Class
     Partial Public Class AS5300ConnectivityView

@@ -502,7 +502,7 @@ Friend Class WorkOrder
         End Using
         If relatedDetail.PrimaryTable Is Nothing Then Return
 
-        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.AS5300MenuList.Fields.UserDirectoryNumber.ToString)
+        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.AS5300MenuList.Fields.User_Directory_Number.ToString)
         If dcNumber IsNot Nothing Then
             For Each drData As DataRow In relatedDetail.PrimaryTable.Rows
                 AddNumberFromRowAndColumn(drData, dcNumber, relatedDetail)
@@ -517,7 +517,7 @@ Friend Class WorkOrder
         End Using
         If relatedDetail.PrimaryTable Is Nothing Then Return
 
-        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.CiscoMenuList.Fields.DirectoryNumber.ToString)
+        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.CiscoMenuList.Fields.Directory_Number.ToString)
         If dcNumber IsNot Nothing Then
             For Each drData As DataRow In relatedDetail.PrimaryTable.Rows
                 AddNumberFromRowAndColumn(drData, dcNumber, relatedDetail)
