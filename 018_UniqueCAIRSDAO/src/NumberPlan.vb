@@ -86,9 +86,9 @@ Public Class NumberPlan
     Private Sub ValidateNumberPlanMask(p_modelState As ModelState)
         Dim data As DataSet = CType(p_modelState.HashTable("DataSet"), DataSet)
         Dim row As DataRow = data.Tables(0).Rows(0)
-        Dim numberMask As String = UCase(row(Schema.NumberPlanMain.Fields.DirectoryMask.ToString).ToString)
+        Dim numberMask As String = UCase(row(Schema.NumberPlanMain.Fields.Directory_Number_Mask.ToString).ToString)
         If numberMask.Contains("X") Then numberMask = numberMask.Replace("X", "#")
-        row(Schema.NumberPlanMain.Fields.DirectoryMask.ToString) = numberMask 'Update the data with the updated string so it is validated in the next loop and stored into the db.
+        row(Schema.NumberPlanMain.Fields.Directory_Number_Mask.ToString) = numberMask 'Update the data with the updated string so it is validated in the next loop and stored into the db.
         For Each c As Char In numberMask.ToCharArray
             Select Case c
                 Case "0"c To "9"c
@@ -108,7 +108,7 @@ Public Class NumberPlan
         Dim helper As New DAOHelper
         Dim builder As New DAOHelper.DAOCommandBuilder(helper)
         Dim numberPlanSchema As New Schema.NumberPlanMain
-        builder.AddRawSQLText("SELECT " & numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.AreaCode) & " FROM " & numberPlanSchema.TableName & " WHERE ")
+        builder.AddRawSQLText("SELECT " & numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.Area_Code) & " FROM " & numberPlanSchema.TableName & " WHERE ")
         builder.AddSQLExpression(numberPlanSchema.Fn(Schema.NumberPlanMain.Fields.GUID), "=", numberPlanGUID, DbType.Guid)
         Dim command As DbCommand = builder.BuildDbCommand(True)
         ' No matching row gives Nothing and a null area code gives DBNull; both are returned

@@ -614,8 +614,8 @@ Public Class NumberPlanListing
             ' The outer join with a null SiteGUID keeps only plans that have no site
             ' association.
             cmdBuilder.AddRawSQLText(schNumberPlanSiteAssociation.Fn(Schema.NumberPlanSiteAssociation.Fields.SiteGUID, True) & " IS NULL")
-            cmdBuilder.AddRawSQLText(" AND " & schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.DialPlanType, True) & "=")
-            cmdBuilder.AddSQLParameter(schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.DialPlanType, False), Table.NumberPlanMain.DialPlanType.Commercial, DbType.Int32)
+            cmdBuilder.AddRawSQLText(" AND " & schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.Number_Plan_Type, True) & "=")
+            cmdBuilder.AddSQLParameter(schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.Number_Plan_Type, False), Table.NumberPlanMain.DialPlanType.Commercial, DbType.Int32)
             Dim cmd As Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
             Dim result As Object
             ' With several unlinked plans, ExecuteScalar takes the first row returned.
@@ -646,8 +646,8 @@ Public Class NumberPlanListing
         cmdBuilder.AddRawSQLText(schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.GUID, True) & "=" & schNumberPlanSiteAssociation.Fn(Schema.NumberPlanSiteAssociation.Fields.NumberPlanGUID, True) & " WHERE ")
         cmdBuilder.AddRawSQLText(schNumberPlanSiteAssociation.Fn(Schema.NumberPlanSiteAssociation.Fields.SiteGUID, True) & "=")
         cmdBuilder.AddSQLParameter(schNumberPlanSiteAssociation.Fn(Schema.NumberPlanSiteAssociation.Fields.SiteGUID, False), siteGuid, DbType.Guid)
-        cmdBuilder.AddRawSQLText(" AND " & schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.DialPlanType, True) & "=")
-        cmdBuilder.AddSQLParameter(schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.DialPlanType, False), Table.NumberPlanMain.DialPlanType.Commercial, DbType.Int32)
+        cmdBuilder.AddRawSQLText(" AND " & schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.Number_Plan_Type, True) & "=")
+        cmdBuilder.AddSQLParameter(schNumberPlanMain.Fn(Schema.NumberPlanMain.Fields.Number_Plan_Type, False), Table.NumberPlanMain.DialPlanType.Commercial, DbType.Int32)
 
         Dim cmd As Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
         Dim result As Object

@@ -223,7 +223,6 @@ Namespace Schema
             Name
             NumberLabel
             NumberPlanTypeID
-            DialPlanType
         End Enum
     End Class
 
