@@ -383,8 +383,8 @@ Partial Public Class ConfiguredSet
             End If
 
             For Each NumberPlanRow As DataRow In numberDs.Tables(sNumberPlanBySwitchAndSiteTable).Rows
-                If numberPlanFk = CType(NumberPlanRow(Schema.NumberPlanMain.Fields.PrimaryKey.ToString), Guid) Then
-                    Return NumberPlanRow(Schema.NumberPlanMain.Fields.AreaCode.ToString).ToString
+                If numberPlanFk = CType(NumberPlanRow(Schema.NumberPlanMain.Fields.GUID.ToString), Guid) Then
+                    Return NumberPlanRow(Schema.NumberPlanMain.Fields.Area_Code.ToString).ToString
                 End If
             Next
             ' The number was found but no plan row matched its plan key.

@@ -17,7 +17,7 @@ Public Class NumberPlanHelper
     ''' </summary>
     Private ReadOnly Property DirectoryMask(ByVal formatForDisplay As Boolean) As String
         Get
-            Dim mask As String = Me.FieldValue(NumberPlanMain.Fields.DirectoryMask).ToString()
+            Dim mask As String = Me.FieldValue(NumberPlanMain.Fields.Directory_Number_Mask).ToString()
 
             If formatForDisplay Then
                 Dim c As Char

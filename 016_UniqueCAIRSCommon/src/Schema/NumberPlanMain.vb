@@ -214,9 +214,6 @@ Namespace Schema
             Interface_911_Prefix
             Standard_Directory_Link_Option
             Standard_Directory_Prefix
-            DirectoryMask
-            PrimaryKey
-            AreaCode
             DN_Main
             NumberPlanName
             TypeGUID
