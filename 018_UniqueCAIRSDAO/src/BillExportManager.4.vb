@@ -171,16 +171,16 @@ Friend Partial Class BillExecution
         End Function
 
         ''' <summary>
-        ''' Prints the building number, the building and then city/state/zip, one line each.
+        ''' Prints the building number, the street and then city/state/zip, one line each.
         ''' Empty parts are dropped by AddTextLine, and the country is not printed.
         ''' </summary>
         Private Sub AddAddressToText(ByVal myText As Infragistics.Documents.Report.Text.IText, ByVal drAddress As DataRow, ByVal schAddress As Schema.Address)
             AddTextLine(myText, drAddress(schAddress.Fn(Schema.Address.Fields.BuildingNumber, False)).ToString)
-            AddTextLine(myText, drAddress(schAddress.Fn(Schema.Address.Fields.Building, False)).ToString)
+            AddTextLine(myText, drAddress(schAddress.Fn(Schema.Address.Fields.Street, False)).ToString)
 
             Dim city As String = drAddress(schAddress.Fn(Schema.Address.Fields.City, False)).ToString
-            Dim state As String = drAddress(schAddress.Fn(Schema.Address.Fields.State, False)).ToString
-            Dim zip As String = drAddress(schAddress.Fn(Schema.Address.Fields.ZipCode, False)).ToString
+            Dim state As String = drAddress(schAddress.Fn(Schema.Address.Fields.State_Province, False)).ToString
+            Dim zip As String = drAddress(schAddress.Fn(Schema.Address.Fields.Zip_Postal, False)).ToString
             AddAddressToText_AddCityStateZip(myText, city, state, zip)
         End Sub
 
@@ -244,11 +244,11 @@ Friend Partial Class BillExecution
 
                 Dim drAddress As DataRow = dtAddress.NewRow
                 Dim guidCol As String = schAddress.Fn(Schema.Address.Fields.GUID, False)
-                Dim addressGuid As String = schAddress.Fn(Schema.Address.Fields.Building, False)
+                Dim addressGuid As String = schAddress.Fn(Schema.Address.Fields.Street, False)
                 Dim cityCol As String = schAddress.Fn(Schema.Address.Fields.City, False)
-                Dim stateCol As String = schAddress.Fn(Schema.Address.Fields.State, False)
-                Dim zipCodeCol As String = schAddress.Fn(Schema.Address.Fields.ZipCode, False)
-                Dim countryCol As String = schAddress.Fn(Schema.Address.Fields.CountryCode, False)
+                Dim stateCol As String = schAddress.Fn(Schema.Address.Fields.State_Province, False)
+                Dim zipCodeCol As String = schAddress.Fn(Schema.Address.Fields.Zip_Postal, False)
+                Dim countryCol As String = schAddress.Fn(Schema.Address.Fields.Country_Region, False)
 
                 drAddress.Item(guidCol) = System.Guid.Empty
                 drAddress.Item(addressGuid) = "1234 Earnest Hemingway Street"

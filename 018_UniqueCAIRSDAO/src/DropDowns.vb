@@ -1856,10 +1856,10 @@ Public Class DropDowns
            Dim sqlBuilder As New DAOHelper.DAOCommandBuilder(m_daoHelper)
            Dim ba As New Unique.CAIRS.Common.Schema.Address
            Dim addressID As String = ba.Fn(Schema.Address.Fields.GUID)
-           Dim ln1 As String = ba.Fn(Schema.Address.Fields.Line1)
+           Dim ln1 As String = ba.Fn(Schema.Address.Fields.Street)
            Dim ln2 As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.Line2)
            Dim city As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.City)
-           Dim state As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.State)
+           Dim state As String = ba.Fn(Unique.CAIRS.Common.Schema.Address.Fields.State_Province)
            Dim ddName As String
            Dim dataAdapter As System.Data.Common.DbDataAdapter = m_daoHelper.DB.GetDataAdapter()
 

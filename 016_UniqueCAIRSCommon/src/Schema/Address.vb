@@ -154,14 +154,9 @@ Partial Public Class Address
         Address_Type
         Address_GUID
         BuildingNumber
-        Building
-        State
-        ZipCode
-        CountryCode
         Name
         FirstLine
         BusinessAddressId
-        Line1
         Line2
     End Enum
 End Class
