@@ -22,8 +22,8 @@ Public Class FrmManageStatusList
     ''' callDateColumnFormat.
     ''' </summary>
     Dim schStatus As New Common.Schema.AccountStatusManagement
-    Dim fldDateApplied As String = schStatus.Fn(Common.Schema.AccountStatusManagement.Fields.DateApplied, False)
-    Dim fldDateRequested As String = schStatus.Fn(Common.Schema.AccountStatusManagement.Fields.DateRequested, False)
+    Dim fldDateApplied As String = schStatus.Fn(Common.Schema.AccountStatusManagement.Fields.Date_Applied, False)
+    Dim fldDateRequested As String = schStatus.Fn(Common.Schema.AccountStatusManagement.Fields.Date_Requested, False)
     Public Sub New()
         MyBase.New(New ControlUtilities.Generic.UniqueActionSet("AccountStatusManagement.LIST", Nothing, Nothing, Nothing, Nothing, Nothing), True, True)
 

@@ -98,8 +98,8 @@ Friend Partial Class BillExecution
             End If
 
             If IsDataTableWithRows(dtManageAcct) Then
-                Dim effectiveDateColOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.EffectiveDate, False)).Ordinal
-                Dim statusOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.DocuTapeAcctStatus, False)).Ordinal
+                Dim effectiveDateColOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.Date_Applied, False)).Ordinal
+                Dim statusOrdinal As Integer = dtManageAcct.Columns(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.Status, False)).Ordinal
                 Dim drMatch As DataRow = Nothing
 
                 ' Starting from OPEN means that when the first change in the table is already

@@ -368,8 +368,8 @@ Partial Friend Class BillExecution
         srch.AddItemToSearch(New Utilities.Search.Item(fnAccountGuid, "=", bacGuid, DbType.Guid))
         ' Status changes without an effective date are left out. The rest are ordered from
         ' earliest to latest effective date.
-        srch.AddItemToSearch(New Utilities.Search.Item(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.EffectiveDate), " IS NOT ", DBNull.Value, DbType.Date))
-        Return DoSelectWithoutDisplay(schManageAcct.TableName, srch, False, " ORDER BY " & schManageAcct.Fn(Schema.AccountStatusManagement.Fields.EffectiveDate), 0, "*", Nothing, False, False)
+        srch.AddItemToSearch(New Utilities.Search.Item(schManageAcct.Fn(Schema.AccountStatusManagement.Fields.Date_Applied), " IS NOT ", DBNull.Value, DbType.Date))
+        Return DoSelectWithoutDisplay(schManageAcct.TableName, srch, False, " ORDER BY " & schManageAcct.Fn(Schema.AccountStatusManagement.Fields.Date_Applied), 0, "*", Nothing, False, False)
     End Function
 
     Private Function DoCreateBillForCycle(ByVal p_modelState As Utilities.ModelState, ByVal processManager As ServiceLogHelper) As Guid

@@ -128,13 +128,9 @@ Partial Public Class AccountStatusManagement
         Date_Applied
         Note
         PersonGUid
-        DateApplied
-        DateRequested
         AccountGUID
         billing_account_guid
         change_type
-        EffectiveDate
-        DocuTapeAcctStatus
         AccountNumber
         DateCreated
         AccountStatusId
