@@ -214,16 +214,12 @@ Namespace Schema
             Interface_911_Prefix
             Standard_Directory_Link_Option
             Standard_Directory_Prefix
-            DirectoryMask
-            PrimaryKey
-            AreaCode
             DN_Main
             NumberPlanName
             TypeGUID
             Name
             NumberLabel
             NumberPlanTypeID
-            DialPlanType
         End Enum
     End Class
 

@@ -502,7 +502,7 @@ Friend Class WorkOrder
         End Using
         If relatedDetail.PrimaryTable Is Nothing Then Return
 
-        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.AS5300MenuList.Fields.UserDirectoryNumber.ToString)
+        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.AS5300MenuList.Fields.User_Directory_Number.ToString)
         If dcNumber IsNot Nothing Then
             For Each drData As DataRow In relatedDetail.PrimaryTable.Rows
                 AddNumberFromRowAndColumn(drData, dcNumber, relatedDetail)
@@ -517,7 +517,7 @@ Friend Class WorkOrder
         End Using
         If relatedDetail.PrimaryTable Is Nothing Then Return
 
-        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.CiscoMenuList.Fields.DirectoryNumber.ToString)
+        Dim dcNumber As DataColumn = relatedDetail.PrimaryTable.Columns(CAIRS.Common.Schema.View.CiscoMenuList.Fields.Directory_Number.ToString)
         If dcNumber IsNot Nothing Then
             For Each drData As DataRow In relatedDetail.PrimaryTable.Rows
                 AddNumberFromRowAndColumn(drData, dcNumber, relatedDetail)
@@ -930,7 +930,7 @@ Friend Class WorkOrder
         ' Filtered to one circuit, so the ORDER BY on CircuitGUID then SegmentNumber yields
         ' segments in segment-number order. Only the report table's select fields are read.
         Dim srchItem As Search.Item = Search.Item.NewSearchByGuid(circuitGuid, Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID))
-        Dim dt As DataTable = Me.Base.DoSelectWithoutDisplay(Me.OrderReport.Sch.Segment.TableName, srchItem, False, " ORDER BY " & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID) & "," & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.SegmentNumber), 0, tblSegment.FieldsForSQLSelect)
+        Dim dt As DataTable = Me.Base.DoSelectWithoutDisplay(Me.OrderReport.Sch.Segment.TableName, srchItem, False, " ORDER BY " & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.CircuitGUID) & "," & Me.OrderReport.Sch.Segment.Fn(Schema.Segment.Fields.Segment_Number), 0, tblSegment.FieldsForSQLSelect)
         Return dt
     End Function
 
