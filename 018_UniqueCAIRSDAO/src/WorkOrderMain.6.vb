@@ -286,7 +286,7 @@ Partial Public Class WorkOrderMain
 
         'now start grabbing the packagefields for the packageGuid
         'using expanded fields for auto number generation
-        Dim packageFieldsFilter As New Unique.Utilities.Search.Item(schPackageFields.Fn(Schema.WorkPackageFields.Fields.PackageGUID, False), "=", packageGuid, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
+        Dim packageFieldsFilter As New Unique.Utilities.Search.Item(schPackageFields.Fn(Schema.WorkPackageFields.Fields.WorkOrderPackageGUID, False), "=", packageGuid, DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None)
         ' An empty or missing result leaves every value below at its empty default, so the order
         ' takes all of these values from the project.
         Dim tblPkgFields As DataTable = MyBase.DoSelectWithoutDisplay(schPackageFields.TableName, packageFieldsFilter, True, Nothing, 0, "*", Nothing, False)
@@ -306,67 +306,67 @@ Partial Public Class WorkOrderMain
 
         If tblPkgFields IsNot Nothing AndAlso tblPkgFields.Rows.Count > 0 Then
             For Each drPkgField As DataRow In tblPkgFields.Rows
-                orderOrgFieldName = CType(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.FieldName, False)), String)
+                orderOrgFieldName = CType(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Field_Name, False)), String)
                 ' check to make sure the field is the right one for accountGuid
                 If orderOrgFieldName = Schema.WorkProject.Fields.AccountGUID.ToString Then
                     ' TryCastGuid is used so a value that is not a GUID leaves the variable empty,
                     ' and the project default is then used.
-                    accountGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    accountGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
                 ' check to make sure the field is the right one for building Guid
                 If orderOrgFieldName = schProject.Fn(Schema.WorkProject.Fields.BuildingGuid, False) Then
-                    buildingGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    buildingGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
                 ' check to make sure the field is the right one for ContactName
                 If orderOrgFieldName.ToUpper.Contains("CONTACT") AndAlso orderOrgFieldName.ToUpper.Contains("NAME") Then
                     ' A DBNull value turns into an empty string here, which makes the project
                     ' contact name apply later.
-                    contactName = drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)).ToString.Trim
+                    contactName = drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)).ToString.Trim
                 End If
                 ' check to make sure the field is the right one for ContactPhone
                 If orderOrgFieldName.ToUpper.Contains("CONTACT") AndAlso orderOrgFieldName.ToUpper.Contains("PHONE") Then
-                    contactPhone = drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)).ToString.Trim
+                    contactPhone = drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)).ToString.Trim
                 End If
 
                 ' check to make sure the field is the right one for tcoGuid
                 If orderOrgFieldName = Schema.WorkOrderMain.Fields.TCOGUID.ToString Then
-                    tcoGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    tcoGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check to make sure the field is the right one for orderOrgGuid
                 If orderOrgFieldName = Schema.WorkOrderMain.Fields.OrganizationGUID.ToString Then
-                    orderOrgGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    orderOrgGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check to make sure the field is the right one for siteGuid
                 If orderOrgFieldName = Schema.WorkOrderMain.Fields.SiteGUID.ToString Then
-                    siteGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    siteGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check to make sure the field is the right one for organizationGuid
                 If orderOrgFieldName = Schema.WorkOrderMain.Fields.OrganizationGUID.ToString Then
-                    organizationGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    organizationGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check to make sure the field is the right one for assetGuid
                 If orderOrgFieldName = Schema.WorkProject.Fields.SwitchGUID.ToString Then
-                    assetGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    assetGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check to make sure the field is the right one for streetGuid
                 If orderOrgFieldName = Schema.WorkOrderMain.Fields.StreetGUID.ToString Then
-                    streetGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    streetGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check to make sure the field is the right one for orderSubmitterGuid
                 If orderOrgFieldName = Schema.WorkOrderMain.Fields.Created_By_User_GUID.ToString Then
-                    orderSubmitterGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)))
+                    orderSubmitterGuid = GuidHelper.TryCastGuid(drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)))
                 End If
 
                 ' check for any fields that belong to extensions
                 If orderOrgFieldName.Contains("Order_Trouble_Misc") Then
-                    If drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)).ToString.Trim <> "" Then
-                        dictExtensionFields.Add(orderOrgFieldName, drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.ObjectDbValue, False)).ToString.Trim)
+                    If drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)).ToString.Trim <> "" Then
+                        dictExtensionFields.Add(orderOrgFieldName, drPkgField(schPackageFields.Fn(Schema.WorkPackageFields.Fields.Value, False)).ToString.Trim)
                     End If
                 End If
 

@@ -484,7 +484,7 @@ Public Class WorkProjectPackageFields
         Dim drPACKAGE As DataRow = dtPack.Rows(0)
         Dim guidConfigID As System.Guid = GuidHelper.ObjectToGuid(drPACKAGE(schConfigFields.Fn(UNI.Schema.ConfigurationPackageFields.Fields.GUID, False)))
 
-        Dim guidPackage As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "WorkPackageFields", UNI.Schema.WorkPackageFields.Fields.WorkPackageGUID.ToString, guidConfigID, "GUID", False))
+        Dim guidPackage As Guid = GuidHelper.ObjectToGuid(ExecuteScalarByRecord(New DAOHelper(Nothing, Nothing, Nothing), "WorkPackageFields", UNI.Schema.WorkPackageFields.Fields.WorkOrderPackageGUID.ToString, guidConfigID, "GUID", False))
         ' This starts as Guid.Empty and is passed ByRef. The callee fills in the package's work
         ' order, which is then stored in the model state.
         Dim guidWorkOrder As New Guid
@@ -521,8 +521,8 @@ Public Class WorkProjectPackageFields
         Dim cmd As DbCommand = sql.BuildDbCommand(True)
 
         Dim schemaFields As New UNI.Schema.WorkPackageFields
-        Dim iOrdinalDisplay As Integer = dtPack.Columns(schemaFields.Fn(UNI.Schema.WorkPackageFields.Fields.SourceFieldDisplayKey, False)).Ordinal
-        Dim iOrdinalFieldname As Integer = dtPack.Columns(schemaFields.Fn(UNI.Schema.WorkPackageFields.Fields.PackageFieldName, False)).Ordinal
+        Dim iOrdinalDisplay As Integer = dtPack.Columns(schemaFields.Fn(UNI.Schema.WorkPackageFields.Fields.Display_Name, False)).Ordinal
+        Dim iOrdinalFieldname As Integer = dtPack.Columns(schemaFields.Fn(UNI.Schema.WorkPackageFields.Fields.Field_Name, False)).Ordinal
         Dim iOrdinalWFGuid As Integer = dtPack.Columns(schemaFields.Fn(UNI.Schema.WorkPackageFields.Fields.WorkFlowCustomFieldGUID, False)).Ordinal
 
         '*******************************************************************************************************
@@ -562,7 +562,7 @@ Public Class WorkProjectPackageFields
         sql.AddRawSQLText("SELECT * FROM ")
         sql.AddRawSQLText("WorkPackageFields")
         sql.AddRawSQLText(" WHERE ")
-        sql.AddSQLExpression(UNI.Schema.WorkPackageFields.Fields.WorkPackageGUID.ToString, "=", guidPackage, DbType.Guid)
+        sql.AddSQLExpression(UNI.Schema.WorkPackageFields.Fields.WorkOrderPackageGUID.ToString, "=", guidPackage, DbType.Guid)
         Dim cmd As DbCommand = sql.BuildDbCommand(True)
         dst_PackageFields = db.DB.ExecuteDataSet(cmd)
 
@@ -593,13 +593,13 @@ Public Class WorkProjectPackageFields
         '   Description and Notes WorkOrder Fields attached to the Request
         '***********************************************************************
         Dim schemaPack As New UNI.Schema.WorkPackageFields
-        Dim iOrdinalDisplayName As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.PackageFieldName, False)).Ordinal
-        Dim iOrdinalFieldValue As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.PortalValue, False)).Ordinal
-        Dim OriginalFieldValue As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.PortalOriginalValue, False)).Ordinal
+        Dim iOrdinalDisplayName As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.Field_Name, False)).Ordinal
+        Dim iOrdinalFieldValue As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.Value, False)).Ordinal
+        Dim OriginalFieldValue As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.ExtendedValue, False)).Ordinal
         Dim iOrdinalCustomGuid As Integer = dtPackageField.Columns(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.WorkFlowCustomFieldGUID, False)).Ordinal
         For Each drPackFields As DataRow In dtPackageField.Rows
             Dim strDisplayname As String = drPackFields(iOrdinalDisplayName).ToString
-            Dim guidConfigID As System.Guid = IsItDBNull.GetGuid(drPackFields(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.WorkPackageGUID, False)))
+            Dim guidConfigID As System.Guid = IsItDBNull.GetGuid(drPackFields(schemaPack.Fn(UNI.Schema.WorkPackageFields.Fields.WorkOrderPackageGUID, False)))
             ' The work order is looked up again for each row from that row's WorkPackageGUID,
             ' replacing the value found above. The value returned through orderGUID is therefore
             ' the one found for the last row.
@@ -749,12 +749,12 @@ Public Class WorkProjectPackageFields
         'Get all the Values of the package fields and put them into the grid table
         '*****************************************************************************
 
-        Dim iOrdinalFIELDNAME As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.PackageFieldName.ToString).Ordinal
-        Dim iOrdinalPortalValue As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.PortalValue.ToString).Ordinal
-        Dim iOrdinalPortalOriginalValue As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.PortalOriginalValue.ToString).Ordinal
-        Dim iOrdinalFieldDataType As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.FieldDataTypeCode.ToString).Ordinal
-        Dim iOrdinalSOURCEDISPLAYKEY As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.SourceFieldDisplayKey.ToString).Ordinal
-        Dim iOrdinalSourceValue As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.SourceFieldValue.ToString).Ordinal
+        Dim iOrdinalFIELDNAME As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.Field_Name.ToString).Ordinal
+        Dim iOrdinalPortalValue As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.Value.ToString).Ordinal
+        Dim iOrdinalPortalOriginalValue As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.ExtendedValue.ToString).Ordinal
+        Dim iOrdinalFieldDataType As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.DataType.ToString).Ordinal
+        Dim iOrdinalSOURCEDISPLAYKEY As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.Display_Name.ToString).Ordinal
+        Dim iOrdinalSourceValue As Integer = dtValues.Columns(UNI.Schema.WorkPackageFields.Fields.RelatedGUID.ToString).Ordinal
         Dim oConfig As Object = Nothing
         Dim strPACKAGEFIELDNAME As String = UNI.Schema.WorkPackageFields.Fields.PackageFieldName.ToString
         Dim strFIELDORDER As String = UNI.Schema.WorkPackageFields.Fields.FieldOrder.ToString

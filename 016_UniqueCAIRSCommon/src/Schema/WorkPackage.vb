@@ -359,14 +359,6 @@ Partial Public Class WorkPackageFields
         WorkPackageGUID
         FieldOrder
         PackageFieldName
-        SourceFieldDisplayKey
-        PortalValue
-        PortalOriginalValue
-        FieldDataTypeCode
-        SourceFieldValue
-        PackageGUID
-        FieldName
-        ObjectDbValue
     End Enum
 End Class ' WorkPackageFields
 
