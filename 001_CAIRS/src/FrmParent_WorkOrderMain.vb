@@ -640,8 +640,8 @@ Public Class FrmParent_WorkOrderMain
     Private Sub LoadContactInfo()
         ' The order and billing account keys are read from the current model values, not from
         ' WorkOrderInfo.
-        Dim workOrderGuid As Guid = GuidHelper.ObjectToGuid(AMC.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.RecordGuid.ToString, True, False, False))
-        Dim accountGuid As Guid = GuidHelper.ObjectToGuid(AMC.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.BillingAccountGuid.ToString, True, False, False))
+        Dim workOrderGuid As Guid = GuidHelper.ObjectToGuid(AMC.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.GUID.ToString, True, False, False))
+        Dim accountGuid As Guid = GuidHelper.ObjectToGuid(AMC.CurrentFieldValue(Unique.CAIRS.Common.Schema.View.WorkOrderAdjustable.Fields.AccountGUID.ToString, True, False, False))
         m_frmContactInfo.LoadDataAsync(workOrderGuid, accountGuid)
     End Sub
 

@@ -65,8 +65,8 @@ Public Class Frm_SelectOptionalWorkCenters
             Column1 = ""
             ' Only rows flagged optional are listed; the rest never reach the dialog.
             If row.Item(T_W.Fn(View.WorkCenterView.Fields.IsOptional)) Then
-                Column1 = "TF:" & row.Item(T_W.Fn(View.WorkCenterView.Fields.TimeFrame)).ToString
-                Column1 &= " " & row.Item(T_W.Fn(View.WorkCenterView.Fields.Name)).ToString
+                Column1 = "TF:" & row.Item(T_W.Fn(View.WorkCenterView.Fields.Time_Frame)).ToString
+                Column1 &= " " & row.Item(T_W.Fn(View.WorkCenterView.Fields.WorkCenterName)).ToString
                 ' GetTF and GetWCName parse this text back, so changing its format breaks both.
                 WorkCenterCheckList.Items.Add(Column1, False)
             End If

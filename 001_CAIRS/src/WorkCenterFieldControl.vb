@@ -344,7 +344,7 @@ Public Class WorkCenterFieldControl
                 compType = Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Bulk_Import_Project
         End Select
         For Each dr As DataRow In dtDependentComponents.Rows
-            Dim tmpComponentType As Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType = CType(dr(relatedRecordEnum.Fn(Unique.CAIRS.Common.Schema.WorkOrderRelatedRecords.Fields.ChildRecordTypeFK, False)), Byte)
+            Dim tmpComponentType As Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType = CType(dr(relatedRecordEnum.Fn(Unique.CAIRS.Common.Schema.WorkOrderRelatedRecords.Fields.ComponentType, False)), Byte)
             If tmpComponentType = compType Then ConfiguredCount += 1
         Next
         ' Three related rows of the matching type give "Configured (3)".

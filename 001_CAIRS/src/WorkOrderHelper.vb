@@ -93,8 +93,8 @@ Public Class WorkOrderHelper
       Dim dataTable As DataTable = ds.Tables("WorkFlowFieldDropDownValues")
       Dim valueListToFill As New Infragistics.Win.ValueList
       For Each datarow As DataRow In dataTable.Rows
-         If CStr(datarow(Common.Schema.View.WorkFlowFieldDropDownValues.Fields.FieldName.ToString)) = fieldName Then
-            valueListToFill.ValueListItems.Add(datarow(Common.Schema.View.WorkFlowFieldDropDownValues.Fields.SqlValue.ToString), datarow(Common.Schema.View.WorkFlowFieldDropDownValues.Fields.DisplayName.ToString))
+         If CStr(datarow(Common.Schema.View.WorkFlowFieldDropDownValues.Fields.Name.ToString)) = fieldName Then
+            valueListToFill.ValueListItems.Add(datarow(Common.Schema.View.WorkFlowFieldDropDownValues.Fields.DataValue.ToString), datarow(Common.Schema.View.WorkFlowFieldDropDownValues.Fields.DataDescription.ToString))
          End If
       Next
       Return valueListToFill

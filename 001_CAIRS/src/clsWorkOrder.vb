@@ -406,13 +406,13 @@ Public Class clsWorkOrder
             Dim targetWorkCenter As Guid = wc.ControlKeyGUID
             Dim targetWCStatus As WorkOrderMain.CurrentStatus = wc.WorkCenterStatus
             For Each wcRow As DataRow In wcTable.Rows
-                If wcRow(wcView.Fn(WorkCenterView.Fields.WorkCenterLGGUID)).ToString = targetWorkCenter.ToString Then
-                    wcRow(wcView.Fn(WorkCenterView.Fields.CurrentStatus)) = targetWCStatus
+                If wcRow(wcView.Fn(WorkCenterView.Fields.WorkCenterGUID)).ToString = targetWorkCenter.ToString Then
+                    wcRow(wcView.Fn(WorkCenterView.Fields.Current_Status)) = targetWCStatus
                     wcRow(wcView.Fn(WorkCenterView.Fields.IsOptional)) = wc.IsOptional
                     ' The assignee and attention message are written only when SendTo is set.
                     ' Otherwise the row keeps its previous values.
                     If wc.SendTo IsNot Nothing Then
-                        wcRow(wcView.Fn(WorkCenterView.Fields.UserGUID)) = wc.SendTo.GUID
+                        wcRow(wcView.Fn(WorkCenterView.Fields.SentToUserGUID)) = wc.SendTo.GUID
                         wcRow(wcView.Fn(WorkCenterView.Fields.AttnMsg)) = wc.AttnMsg
                     End If
                 End If
@@ -466,9 +466,9 @@ Public Class clsWorkOrder
         Next
 
         For Each wcRow As DataRow In wcTable.Rows
-            Dim wcId As Guid = wcRow(wcView.Fn(WorkCenterView.Fields.WorkCenterLGGUID))
+            Dim wcId As Guid = wcRow(wcView.Fn(WorkCenterView.Fields.WorkCenterGUID))
             If wcId = workCenterGUID Then
-                wcRow(wcView.Fn(WorkCenterView.Fields.CurrentStatus)) = newStatus
+                wcRow(wcView.Fn(WorkCenterView.Fields.Current_Status)) = newStatus
                 Exit For
             End If
         Next
@@ -489,11 +489,11 @@ Public Class clsWorkOrder
         Next
 
         For Each wcRow As DataRow In wcTable.Rows
-            Dim wcId As String = wcRow(wcView.Fn(WorkCenterView.Fields.WorkCenterLGGUID)).ToString
+            Dim wcId As String = wcRow(wcView.Fn(WorkCenterView.Fields.WorkCenterGUID)).ToString
             If wcId = targetWorkCenterGUID Then
                 ' A userGUID that is not a valid GUID string throws FormatException here,
                 ' after the object has already been updated.
-                wcRow(wcView.Fn(WorkCenterView.Fields.UserGUID)) = New Guid(userGUID)
+                wcRow(wcView.Fn(WorkCenterView.Fields.SentToUserGUID)) = New Guid(userGUID)
                 wcRow(wcView.Fn(WorkCenterView.Fields.AttnMsg)) = AttnMsg
                 Exit For
             End If
@@ -684,23 +684,23 @@ Public Class clsWorkOrder
     Private Sub BuildWorkCenterObjects()
         m_WorkCenters = New List(Of clsWorkCenter)
         For Each row As DataRow In m_DataSet.Tables("WorkCenterView".ToString).Rows
-            Dim wc As New clsWorkCenter(row(View.WorkCenterView.Fields.WorkCenterName.ToString).ToString() & "(" & row(View.WorkCenterView.Fields.TimeFrame.ToString).ToString() & ")", Convert.ToBoolean(row(View.WorkCenterView.Fields.HasChanged.ToString)), Me)
-            wc.TimeFrame = row(View.WorkCenterView.Fields.TimeFrame.ToString)
+            Dim wc As New clsWorkCenter(row(View.WorkCenterView.Fields.WorkCenterName.ToString).ToString() & "(" & row(View.WorkCenterView.Fields.Time_Frame.ToString).ToString() & ")", Convert.ToBoolean(row(View.WorkCenterView.Fields.HasChanged.ToString)), Me)
+            wc.TimeFrame = row(View.WorkCenterView.Fields.Time_Frame.ToString)
             wc.PositionInTimeFrame = row(View.WorkCenterView.Fields.PositionInTimeFrame.ToString)
-            wc.ControlKeyGUID = row(View.WorkCenterView.Fields.ControlKeyGUID.ToString)
-            wc.WorkCenterGUID = row(View.WorkCenterView.Fields.WorkCenterLGGUID.ToString)
+            wc.ControlKeyGUID = row(View.WorkCenterView.Fields.WorkCenterGUID.ToString)
+            wc.WorkCenterGUID = row(View.WorkCenterView.Fields.WorkCenterGUID.ToString)
             wc.Name = row(View.WorkCenterView.Fields.WorkCenterName.ToString).ToString()
             wc.AttnMsg = row(View.WorkCenterView.Fields.AttnMsg.ToString).ToString()
             ' SendTo stays Nothing when the row has no assigned user.
-            If Not row(View.WorkCenterView.Fields.UserGUID.ToString) Is DBNull.Value Then
+            If Not row(View.WorkCenterView.Fields.SentToUserGUID.ToString) Is DBNull.Value Then
                 wc.SendTo = New Unique.Framework.Security.Model.ModelUserDisplay()
-                wc.SendTo.GUID = GuidHelper.ObjectToGuid(row(View.WorkCenterView.Fields.UserGUID.ToString))
-                wc.SendTo.UserName = StringManip.ObjectToString(row(View.WorkCenterView.Fields.UserName.ToString))
-                wc.SendTo.FirstName = StringManip.ObjectToString(row(View.WorkCenterView.Fields.FirstName.ToString))
-                wc.SendTo.LastName = StringManip.ObjectToString(row(View.WorkCenterView.Fields.LastName.ToString))
-                wc.SendTo.JobTitle = StringManip.ObjectToString(row(View.WorkCenterView.Fields.JobTitle.ToString))
+                wc.SendTo.GUID = GuidHelper.ObjectToGuid(row(View.WorkCenterView.Fields.SentToUserGUID.ToString))
+                wc.SendTo.UserName = StringManip.ObjectToString(row(View.WorkCenterView.Fields.User_Name.ToString))
+                wc.SendTo.FirstName = StringManip.ObjectToString(row(View.WorkCenterView.Fields.First_Name.ToString))
+                wc.SendTo.LastName = StringManip.ObjectToString(row(View.WorkCenterView.Fields.Last_Name.ToString))
+                wc.SendTo.JobTitle = StringManip.ObjectToString(row(View.WorkCenterView.Fields.User_Job_Title.ToString))
             End If
-            wc.WorkCenterStatus = CType(row(View.WorkCenterView.Fields.CurrentStatus.ToString), WorkOrderMain.CurrentStatus)
+            wc.WorkCenterStatus = CType(row(View.WorkCenterView.Fields.Current_Status.ToString), WorkOrderMain.CurrentStatus)
             ' A null IsOptional counts as required.
             If row(View.WorkCenterView.Fields.IsOptional.ToString) IsNot DBNull.Value Then
                 wc.IsOptional = CType(row(View.WorkCenterView.Fields.IsOptional.ToString), Boolean)
@@ -823,7 +823,7 @@ Public Class clsWorkOrder
         Dim isActive As WorkOrderMain.CurrentStatus = WorkOrderMain.CurrentStatus.Pending
         For Each wcRow As DataRow In m_DataSet.Tables(wcView.ViewName).Rows
             If CType(wcRow(wcView.Fn(View.WorkCenterView.Fields.PositionInTimeFrame)), Byte) >= tf AndAlso Not CBool(wcRow(wcView.Fn(View.WorkCenterView.Fields.IsOptional))) Then
-                If CType(wcRow(wcView.Fn(View.WorkCenterView.Fields.CurrentStatus)), Byte) = isActive Then
+                If CType(wcRow(wcView.Fn(View.WorkCenterView.Fields.Current_Status)), Byte) = isActive Then
                     Return True
                 End If
             End If

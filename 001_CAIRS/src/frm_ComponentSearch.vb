@@ -1095,20 +1095,20 @@ Public Class frm_ComponentSearch
             For Each item As KeyValuePair(Of Guid, OrderComponentItem) In lstComponents
                 Dim rowItem As OrderComponentItem = item.Value
                 Dim drFromList As DataRow = dt.NewRow
-                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.ActionKey)) = rowItem.ActionKey
-                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.Action)) = ActionItem.DeriveActionCaption(rowItem.ActionKey)
+                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.Action_Key)) = rowItem.ActionKey
+                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.Action_Name)) = ActionItem.DeriveActionCaption(rowItem.ActionKey)
                 ' Only the date part is stored. Worked number: a call at 14:30 on any day stores
                 ' midnight of that day.
-                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.ActionDate)) = DateTime.Now.Date
+                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.Activity_Date)) = DateTime.Now.Date
                 ' GuidToDbObject is used so an unset AltGuid is converted for the data column
                 ' instead of being stored as a raw Guid.
-                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.AltComponentGUID)) = Utilities.GuidHelper.GuidToDbObject(rowItem.AltGuid)
-                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.Component)) = rowItem.ComponentType
+                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.AltGUID)) = Utilities.GuidHelper.GuidToDbObject(rowItem.AltGuid)
+                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.ComponentType)) = rowItem.ComponentType
                 ' Each preview row gets a fresh GUID of its own. ActivityGUID stays Guid.Empty
                 ' because no activity record exists yet.
                 drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.GUID)) = Guid.NewGuid
                 drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.ActivityGUID)) = Guid.Empty
-                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.ComponentGUID)) = rowItem.RecordGuid
+                drFromList(s.Fn(Schema.View.WorkOrderCompLastActionView.Fields.RecordGUID)) = rowItem.RecordGuid
                 dt.Rows.Add(drFromList)
             Next
             Return dt

@@ -389,18 +389,18 @@ Partial Public Class frm_WorkOrderDetail
         ' project value.
         utxPortalRequest.Text = GeneralOrder.Notes
         utxDescription.Text = GeneralOrder.Description
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.ContactName.ToString, GeneralOrder.ContactName)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.ContactPhone.ToString, GeneralOrder.ContactPhone)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous1.ToString, GeneralOrder.GeneralOrderMiscellaneous1)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous2.ToString, GeneralOrder.GeneralOrderMiscellaneous2)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous3.ToString, GeneralOrder.GeneralOrderMiscellaneous3)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous4.ToString, GeneralOrder.GeneralOrderMiscellaneous4)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous5.ToString, GeneralOrder.GeneralOrderMiscellaneous5)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous6.ToString, GeneralOrder.GeneralOrderMiscellaneous6)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous7.ToString, GeneralOrder.GeneralOrderMiscellaneous7)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous8.ToString, GeneralOrder.GeneralOrderMiscellaneous8)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous9.ToString, GeneralOrder.GeneralOrderMiscellaneous9)
-        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.GeneralOrderMiscellaneous10.ToString, GeneralOrder.GeneralOrderMiscellaneous10)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Contact_Name.ToString, GeneralOrder.ContactName)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Contact_Phone.ToString, GeneralOrder.ContactPhone)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_1.ToString, GeneralOrder.GeneralOrderMiscellaneous1)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_2.ToString, GeneralOrder.GeneralOrderMiscellaneous2)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_3.ToString, GeneralOrder.GeneralOrderMiscellaneous3)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_4.ToString, GeneralOrder.GeneralOrderMiscellaneous4)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_5.ToString, GeneralOrder.GeneralOrderMiscellaneous5)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_6.ToString, GeneralOrder.GeneralOrderMiscellaneous6)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_7.ToString, GeneralOrder.GeneralOrderMiscellaneous7)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_8.ToString, GeneralOrder.GeneralOrderMiscellaneous8)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_9.ToString, GeneralOrder.GeneralOrderMiscellaneous9)
+        UpdateAdjustableTextIfFilled(Schema.View.WorkOrderAdjustable.Fields.Order_Trouble_Misc_10.ToString, GeneralOrder.GeneralOrderMiscellaneous10)
 
         CtlWorkOrderInfo1.utxAltOrderNumber.Text = GeneralOrder.AlternateProjectName
 

@@ -90,7 +90,7 @@ Partial Public Class frm_WorkOrderDetail
 
         If key = WorkOrderAdjustable.Fields.DESCRIPTION.ToString Then
             TextSyncHelper.CellToTextBox(e.Cell, utxDescription)
-        ElseIf key = WorkOrderAdjustable.Fields.PortalRequest.ToString Then
+        ElseIf key = WorkOrderAdjustable.Fields.Portal_Request.ToString Then
             TextSyncHelper.CellToTextBox(e.Cell, utxPortalRequest)
         End If
     End Sub
@@ -119,7 +119,7 @@ Partial Public Class frm_WorkOrderDetail
 #Region "PortalRequest Events"
     Private Sub utxPortalRequest_TextChanged(sender As System.Object, e As System.EventArgs) Handles utxPortalRequest.TextChanged
         If Not SetHeaderAsDirty() Then Exit Sub
-        TextSyncHelper.TextBoxToAmc(utxPortalRequest, amcWorkOrder1, WorkOrderAdjustable.Fields.PortalRequest.ToString)
+        TextSyncHelper.TextBoxToAmc(utxPortalRequest, amcWorkOrder1, WorkOrderAdjustable.Fields.Portal_Request.ToString)
     End Sub
 #End Region
 
@@ -157,7 +157,7 @@ Partial Public Class frm_WorkOrderDetail
 
         ' DESCRIPTION edits in this grid are ignored.
         If key = WorkOrderAdjustable.Fields.DESCRIPTION.ToString Then Exit Sub
-        If key = WorkOrderAdjustable.Fields.PortalRequest.ToString Then
+        If key = WorkOrderAdjustable.Fields.Portal_Request.ToString Then
 
         End If
     End Sub

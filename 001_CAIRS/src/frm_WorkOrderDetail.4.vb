@@ -158,7 +158,7 @@ Partial Public Class frm_WorkOrderDetail
             ' Only the text before the first "." picks the type. For example,
             ' "SetManagement.SELECT.WorkOrder" gives "SetManagement". CStr throws on DBNull, which
             ' ends the whole load through the caller's Catch.
-            Dim Parts As String() = Split(CStr(row(WorkOrderCompLastActionView.Fields.WOTTableName.ToString)), ".")
+            Dim Parts As String() = Split(CStr(row(WorkOrderCompLastActionView.Fields.Action_Key.ToString)), ".")
             ' Several spellings map to one type, such as "CiscoPhone" and "CiscoSets". Add new
             ' table-name prefixes here as well as in the attached-group Select.
             Select Case CStr(Parts(0))

@@ -38,15 +38,15 @@ Partial Public Class frm_WorkOrderDetail
         End If
 
         Dim schema As New Common.Schema.View.WorkOrderCompLastActionView
-        Dim workOrderCompGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(dr(schema.Fn(Common.Schema.View.WorkOrderCompLastActionView.Fields.WorkOrderCompGuid)))
+        Dim workOrderCompGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(dr(schema.Fn(Common.Schema.View.WorkOrderCompLastActionView.Fields.RecordGUID)))
 
         'retrieves and adds record to the hash table.
         Dim displayActionState As ModelState = m_LoadTracker.LoadComponentRecord(actionKeySelect, workOrderCompGuid, componentString)
         ' The last-action record is shown only if the first display succeeds and the row carries a
         ' retrieve model state.
         If Me.getDisplayData(displayActionState, displayModelState, componentString, displayActionState.ActionKey, CDate(dr(3)), devicesNumberFromDirLine, True) Then
-            If dr(Common.Schema.View.WorkOrderCompLastActionView.Fields.RetrieveModelState.ToString()) IsNot DBNull.Value Then
-                Dim retrieveActionState As ModelState = Me.getModelState(CType(dr(Common.Schema.View.WorkOrderCompLastActionView.Fields.RetrieveModelState.ToString()), Byte()))
+            If dr(Common.Schema.View.WorkOrderCompLastActionView.Fields.ModelState_Hash.ToString()) IsNot DBNull.Value Then
+                Dim retrieveActionState As ModelState = Me.getModelState(CType(dr(Common.Schema.View.WorkOrderCompLastActionView.Fields.ModelState_Hash.ToString()), Byte()))
 
                 'get dataset. for eiService we have to update grid dropdowns from retrieveActionState.
                 Dim displayDataset As DataSet = CType(displayModelState.HashTable("DataSet"), DataSet)
@@ -55,7 +55,7 @@ Partial Public Class frm_WorkOrderDetail
                 ' the second display call, so its grid can use them.
                 TransferDropDowns(retrieveDataset, displayDataset)
 
-                Me.getDisplayData(retrieveActionState, displayModelState, componentString, dr(Common.Schema.View.WorkOrderCompLastActionView.Fields.LastActionDescription.ToString()).ToString(), CDate(dr(3)), devicesNumberFromDirLine, False)
+                Me.getDisplayData(retrieveActionState, displayModelState, componentString, dr(Common.Schema.View.WorkOrderCompLastActionView.Fields.Action_Key.ToString()).ToString(), CDate(dr(3)), devicesNumberFromDirLine, False)
             End If
         End If
     End Sub
@@ -121,7 +121,7 @@ Partial Public Class frm_WorkOrderDetail
 
             ' First call the Add Modify class to setup the grid
             Dim createActionState As New ModelState(String.Empty)
-            createActionState.HashTable("OrganizationTree_RelatedOrganizationGuidField") = scoWOAdjustable.Fn(Common.Schema.View.WorkOrderAdjustable.Fields.HierarchyGUID)
+            createActionState.HashTable("OrganizationTree_RelatedOrganizationGuidField") = scoWOAdjustable.Fn(Common.Schema.View.WorkOrderAdjustable.Fields.OrganizationGUID)
             createActionState.HashTable("DataSet") = m_WorkOrder.MainDataSet
             createActionState.HashTable("LoadOnDemand_DisplayKeyForSave") = "WorkOrderAdjustable.List"
             createActionState.HashTable("UserViewSettings_Supported") = True
@@ -146,7 +146,7 @@ Partial Public Class frm_WorkOrderDetail
             amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.UserGUID)).Header.Caption = "Last Opened By"
             amcWorkOrder2.TheGrid.DisplayLayout.Bands(0).Columns(scoWOStatic.Fn(Common.Schema.View.WorkOrderStatic.Fields.Created_By_User_GUID)).Header.Caption = "Created By"
 
-            m_switchGUID = Unique.Utilities.GuidHelper.ObjectToGuid(Me.m_WorkOrder.MainDataSet.Tables(scoWOAdjustable.ViewName.ToString).Rows(0)(scoWOAdjustable.Fn(Common.Schema.View.WorkOrderAdjustable.Fields.FacilityGUID)))
+            m_switchGUID = Unique.Utilities.GuidHelper.ObjectToGuid(Me.m_WorkOrder.MainDataSet.Tables(scoWOAdjustable.ViewName.ToString).Rows(0)(scoWOAdjustable.Fn(Common.Schema.View.WorkOrderAdjustable.Fields.SwitchGUID)))
             ' With no facility GUID there is nothing to look up, so the default switch type is
             ' used.
             If m_switchGUID = System.Guid.Empty Then
@@ -558,10 +558,10 @@ Partial Public Class frm_WorkOrderDetail
                 CtlWorkOrderInfo1.utxAltOrderNumber.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Alternate_Order_Number.ToString).ToString
                 ' For an existing order, read-only state of description and portal request comes
                 ' from the adjustable table's column settings.
-                Dim descIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.WorkOrderDescription.ToString))
+                Dim descIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.Description.ToString))
                 utxDescription.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Description.ToString).ToString
                 utxDescription.ReadOnly = descIsReadOnly
-                Dim portalIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.PortalRequest.ToString))
+                Dim portalIsReadOnly As Boolean = Common.Display.Properties.ColumnReadOnly(dtWorkOrderAdjustable.Columns(WorkOrderAdjustable.Fields.Portal_Request.ToString))
                 utxPortalRequest.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Portal_Request.ToString).ToString
                 utxPortalRequest.ReadOnly = portalIsReadOnly
                 CtlWorkOrderInfo1.utxDueDate.Text = dtWorkOrderHeader.Rows(0)(WorkOrderHeader.Fields.Due_Date.ToString).ToString

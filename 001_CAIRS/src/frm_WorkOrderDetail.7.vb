@@ -21,7 +21,7 @@ Partial Public Class frm_WorkOrderDetail
         Dim dr As System.Data.DataRow
         Dim compGuid As Guid
         For Each dr In dtRelatedRecords.Rows
-            compGuid = GuidHelper.ObjectToGuid(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.CollabID)))
+            compGuid = GuidHelper.ObjectToGuid(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.RecordGUID)))
             m_lastComponentRecords.Add(compGuid)
         Next dr
     End Sub
@@ -31,11 +31,11 @@ Partial Public Class frm_WorkOrderDetail
         Dim dr As System.Data.DataRow
         Dim compGuid As Guid
         For Each dr In dtRelatedRecords.Rows
-            compGuid = GuidHelper.ObjectToGuid(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.CollabID)))
+            compGuid = GuidHelper.ObjectToGuid(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.RecordGUID)))
             ' Components already present at the previous load are skipped, so components present
             ' when the screen first loaded never write to the order.
             If Not m_lastComponentRecords.Contains(compGuid) Then
-                Select Case CType(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.CollabType)), Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType)
+                Select Case CType(dr(wcar.Fn(Schema.View.WorkOrderCompLastActionView.Fields.ComponentType)), Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType)
                     Case Unique.CAIRS.Common.WorkOrders.woDataComponents.componentType.Account
                         'Copy fields sent by account, if they are empty to start with
                         Dim existingAccountLong As Guid = GuidHelper.ObjectToGuid(amcWorkOrder1.CurrentFieldValue(Schema.WorkOrderMain.Fields.AccountGUID.ToString, True, False, False))
@@ -330,7 +330,7 @@ Partial Public Class frm_WorkOrderDetail
 
     Private Function LoadRelatedRecords_GetButtonNumberFromDirLine(ByVal dr As DataRow) As Byte
         Dim altGuid As Guid
-        altGuid = GuidHelper.ObjectToGuid(dr(Schema.View.WorkOrderCompLastActionView.Fields.SetMainLong.ToString))
+        altGuid = GuidHelper.ObjectToGuid(dr(Schema.View.WorkOrderCompLastActionView.Fields.AltGUID.ToString))
 
         'Find the right record from the query so we can use the query logic to put together the 
         'data coming back

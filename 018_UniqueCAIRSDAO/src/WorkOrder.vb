@@ -502,7 +502,7 @@ Public Class WorkOrder
 
         For Each row As DataRow In dtWCView.Rows
             Dim wcGuid As Guid = CType(row(wcSchema.Fn(View.WorkCenterView.Fields.WorkCenterGUID)), Guid)
-            Dim workCenterStatus As Schema.WorkOrderMain.CurrentStatus = CType(row(wcSchema.Fn(View.WorkCenterView.Fields.WorkCenterStatus)), Schema.WorkOrderMain.CurrentStatus)
+            Dim workCenterStatus As Schema.WorkOrderMain.CurrentStatus = CType(row(wcSchema.Fn(View.WorkCenterView.Fields.Current_Status)), Schema.WorkOrderMain.CurrentStatus)
             ' The status name sent in emails is the enum member name, not its numeric value.
             Dim status As String = workCenterStatus.ToString
             Dim workCenterName As String = row(wcSchema.Fn(View.WorkCenterView.Fields.WorkCenterName)).ToString
@@ -510,7 +510,7 @@ Public Class WorkOrder
             Dim message As String = ""
             ' A Guid.Empty value is turned into an empty string below, which later writes NULL
             ' and suppresses the assignment email.
-            Dim userGuidValue As Guid = GuidHelper.ObjectToGuid(row(wcSchema.Fn(View.WorkCenterView.Fields.SentToUser)))
+            Dim userGuidValue As Guid = GuidHelper.ObjectToGuid(row(wcSchema.Fn(View.WorkCenterView.Fields.SentToUserGUID)))
             Dim userGuid As String
 
             If userGuidValue = Guid.Empty Then
@@ -518,11 +518,11 @@ Public Class WorkOrder
             Else
                 userGuid = userGuidValue.ToString
             End If
-            Dim isOptional As Integer = CInt(row(wcSchema.Fn(View.WorkCenterView.Fields.OptionalWorkCenter)))
+            Dim isOptional As Integer = CInt(row(wcSchema.Fn(View.WorkCenterView.Fields.IsOptional)))
 
             ' The string comparison with "" is True for any non-empty attention text.
-            If row(wcSchema.Fn(View.WorkCenterView.Fields.AttentionString)).ToString() > "" Then
-                message = row(wcSchema.Fn(View.WorkCenterView.Fields.AttentionString))
+            If row(wcSchema.Fn(View.WorkCenterView.Fields.AttnMsg)).ToString() > "" Then
+                message = row(wcSchema.Fn(View.WorkCenterView.Fields.AttnMsg))
             End If
 
             Dim workCenterViewDTO As New EmailDto.WorkCenterView(wcGuid)
@@ -784,9 +784,9 @@ Public Class WorkOrder
         Dim vWorkOrderComponentLog As New WorkOrderRelatedRecords
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
         dac.CreateRawSQLText("DELETE FROM " & vWorkOrderComponentLog.TableName & " WHERE ")
-        dac.AddSQLExpression(vWorkOrderComponentLog.Fn(WorkOrderRelatedRecords.Fields.WorkOrderID, False), " = ", p_woGuid, DbType.Guid)
+        dac.AddSQLExpression(vWorkOrderComponentLog.Fn(WorkOrderRelatedRecords.Fields.OrderGUID, False), " = ", p_woGuid, DbType.Guid)
         dac.AddRawSQLText(" AND ")
-        dac.AddSQLExpression(vWorkOrderComponentLog.Fn(WorkOrderRelatedRecords.Fields.RelatedRecordID, False), " = ", p_compGuid, DbType.Guid)
+        dac.AddSQLExpression(vWorkOrderComponentLog.Fn(WorkOrderRelatedRecords.Fields.RecordGUID, False), " = ", p_compGuid, DbType.Guid)
         Dim dbCmd As DbCommand = dac.BuildDbCommand(True)
         dbCmd.Connection = dbConnection
         ' ExecuteNonQuery needs an open connection, unlike DbDataAdapter.Fill, which opens and
@@ -845,20 +845,20 @@ Public Class WorkOrder
         Dim dac As New DAOHelper.DAOInsertCommandBuilder(DAOHelper, wacschema.TableName)
         '== Insert a new Record in WorkOrderRelatedRecords table with Component name to be assigned to the Work Order.
         dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.GUID, False), groupingGuid, DbType.Guid)
-        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.WorkOrderID, False), WOGuid, DbType.Guid)
-        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.RelatedRecordID, False), compGUID, DbType.Guid)
-        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.ActionGUID, False), actionGuid, DbType.Guid)
-        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.ActionDate, False), Now, DbType.Date)
-        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.RelatedRecordTypeId, False), componentTypeEnum, DbType.Byte)
-        ' The BilledPrimaryGuid column is written only when a billed assignment was found.
+        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.OrderGUID, False), WOGuid, DbType.Guid)
+        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.RecordGUID, False), compGUID, DbType.Guid)
+        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.ActionKeyGUID, False), actionGuid, DbType.Guid)
+        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.ActivityDate, False), Now, DbType.Date)
+        dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.ComponentType, False), componentTypeEnum, DbType.Byte)
+        ' The BilledAssignmentGUID column is written only when a billed assignment was found.
         ' Otherwise it is left to its database default.
         If BilledPrimaryGuid <> Guid.Empty Then
-            dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.BilledPrimaryGuid, False), BilledPrimaryGuid, DbType.Guid)
+            dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.BilledAssignmentGUID, False), BilledPrimaryGuid, DbType.Guid)
         End If
         '== if the component being inserted is a set device, add the DirectoryLine GUID
         If componentTypeEnum = woDataComponents.componentType.Set_Device Then
             If directoryLineGUID <> Guid.Empty Then
-                dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.DirectoryLineGUID, False), directoryLineGUID, DbType.Guid)
+                dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.AltGUID, False), directoryLineGUID, DbType.Guid)
             End If
         End If
         '== for these components, add the key name as well
@@ -868,7 +868,7 @@ Public Class WorkOrder
                 (componentTypeEnum = woDataComponents.componentType.SBCServers AndAlso ComponentKeyName <> String.Empty) OrElse
                 (componentTypeEnum = woDataComponents.componentType.VMBox AndAlso ComponentKeyName <> String.Empty) OrElse
                 (componentTypeEnum = woDataComponents.componentType.Cell_Phone AndAlso ComponentKeyName <> String.Empty) Then
-            dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.KeyName, False), ComponentKeyName, DbType.String)
+            dac.AddField(wacschema.Fn(WorkOrderRelatedRecords.Fields.Component_Number_or_Name, False), ComponentKeyName, DbType.String)
         End If
 
         Using dbCmd As DbCommand = dac.BuildDbCommand(True)
@@ -894,9 +894,9 @@ Public Class WorkOrder
         Dim gp As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
 
         ' Work centers are ordered by status first, then by their sequence within each status.
-        Dim OrderBy As String = "ORDER BY " & View.WorkCenterView.Fields.CurrentStatus.ToString & ", " & View.WorkCenterView.Fields.Sequence.ToString
+        Dim OrderBy As String = "ORDER BY " & View.WorkCenterView.Fields.Current_Status.ToString & ", " & View.WorkCenterView.Fields.PositionInTimeFrame.ToString
 
-        gp.AddItemToSearch(New Utilities.Search.Item(View.WorkCenterView.Fields.WorkOrderID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
+        gp.AddItemToSearch(New Utilities.Search.Item(View.WorkCenterView.Fields.OrderGUID.ToString, "=", WorkOrderGUID, DbType.Guid, ""))
 
         Dim dsWorkCenter As DataSet = displayBuilderHlpr.BuildDisplayDataByUserPrivileges("WorkCenterView.List", Me.m_UserPrivs, gp, OrderBy)
 
@@ -938,7 +938,7 @@ Public Class WorkOrder
         dac.AddRawSQLText(" FROM " & schemaFields.ViewName)
         ' All drop-down values for all workflow fields are loaded, not just those of this
         ' order. They are grouped by field id through the ordering.
-        dac.AddRawSQLText(" ORDER BY " & schemaFields.Fn(View.WorkFlowFieldDropDownValues.Fields.WorkFlowFieldId))
+        dac.AddRawSQLText(" ORDER BY " & schemaFields.Fn(View.WorkFlowFieldDropDownValues.Fields.Name))
         Dim da As DbDataAdapter = daoHelper.GetAdapterWithCommandBuilder
         da.SelectCommand = dac.BuildDbCommand(True)
         da.SelectCommand.Connection = dbConnection
@@ -968,7 +968,7 @@ Public Class WorkOrder
         dac.AddRawSQLText("SELECT " & schemaFields.ViewName & ".*")
         dac.AddRawSQLText(" FROM " & tablename)
         dac.AddRawSQLText(" WHERE ")
-        dac.AddRawSQLText(tablename & "." & schemaFields.Fn(View.WorkOrderCompLastActionView.Fields.WorkOrderID))
+        dac.AddRawSQLText(tablename & "." & schemaFields.Fn(View.WorkOrderCompLastActionView.Fields.OrderGUID))
         ' WorkOrderGUID is a Guid, so the concatenated literal can hold only its hex-and-dash
         ' text.
         dac.AddRawSQLText("='" & WorkOrderGUID.ToString & "'")

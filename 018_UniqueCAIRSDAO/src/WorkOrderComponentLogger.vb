@@ -194,9 +194,9 @@ Public Class WorkOrderComponentLogger
         Dim b As DAOHelper.DAOInsertCommandBuilder = New DAOHelper.DAOInsertCommandBuilder(dh, woSchema.TableName)
         b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.GUID), logGuid, DbType.Guid)
         b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.OrderGUID), p_workOrderGUID, DbType.Guid)
-        b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.RelatedRecordGUID), recGUID, DbType.Guid)
-        b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ActionGUID), actionGuid, DbType.Guid)
-        b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentAddedDate), Now, DbType.Date)
+        b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.RecordGUID), recGUID, DbType.Guid)
+        b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ActionKeyGUID), actionGuid, DbType.Guid)
+        b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ActivityDate), Now, DbType.Date)
         b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentType), componentRecordType, DbType.Byte)
         ' The billed assignment column is left out of the insert when no billed assignment
         ' GUID was found.
@@ -219,19 +219,19 @@ Public Class WorkOrderComponentLogger
 
             Select Case componentRecordType
                 Case woDataComponents.componentType.Set_Device
-                    If altGuid <> Guid.Empty Then b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.AltRelatedRecordGuid), altGuid, DbType.Guid)
+                    If altGuid <> Guid.Empty Then b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.AltGUID), altGuid, DbType.Guid)
                     Dim componentName As String = row(5).ToString
-                    b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentName), componentName, DbType.String)
+                    b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.Component_Number_or_Name), componentName, DbType.String)
 
                 Case woDataComponents.componentType.Circuit
                     Dim componentName As String = row(1).ToString
 
-                    b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentName), componentName, DbType.String)
+                    b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.Component_Number_or_Name), componentName, DbType.String)
 
                 Case woDataComponents.componentType.Cell_Phone
                     Dim componentName As String = row(1).ToString
 
-                    b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.ComponentName), componentName, DbType.String)
+                    b.AddField(woSchema.Fn(Schema.WorkOrderRelatedRecords.Fields.Component_Number_or_Name), componentName, DbType.String)
 
             End Select
         End If
@@ -260,7 +260,7 @@ Public Class WorkOrderComponentLogger
 
     ''' <summary>
     ''' Returns the alternate GUID from the newest row for this order and record, by
-    ''' ComponentAddedDate descending. ExecuteScalar reads only that first row. The query runs
+    ''' ActivityDate descending. ExecuteScalar reads only that first row. The query runs
     ''' on its own connection, not the logging transaction.
     ''' </summary>
     Private Function LogWorkOrderComponentActivity_GetAltGUID(ByVal orderGUID As Guid, ByVal recordGUID As Guid) As Guid
@@ -270,14 +270,14 @@ Public Class WorkOrderComponentLogger
         Dim associationGuid As Guid
 
         Dim cmd As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(dh)
-        cmd.AddRawSQLText("SELECT " & sch.Fn(Schema.WorkOrderRelatedRecords.Fields.AltRelatedRecordGuid, True) & " FROM " & sch.TableName)
+        cmd.AddRawSQLText("SELECT " & sch.Fn(Schema.WorkOrderRelatedRecords.Fields.AltGUID, True) & " FROM " & sch.TableName)
         cmd.AddRawSQLText(" WHERE ")
         cmd.AddRawSQLText("(")
         cmd.AddSQLExpression(sch.Fn(Schema.WorkOrderRelatedRecords.Fields.OrderGUID), "=", orderGUID, DbType.Guid)
         cmd.AddRawSQLText(") AND (")
-        cmd.AddSQLExpression(sch.Fn(Schema.WorkOrderRelatedRecords.Fields.RelatedRecordGUID), "=", recordGUID, DbType.Guid)
+        cmd.AddSQLExpression(sch.Fn(Schema.WorkOrderRelatedRecords.Fields.RecordGUID), "=", recordGUID, DbType.Guid)
         cmd.AddRawSQLText(")")
-        cmd.AddRawSQLText(" ORDER BY " & Schema.WorkOrderRelatedRecords.Fields.ComponentAddedDate.ToString)
+        cmd.AddRawSQLText(" ORDER BY " & Schema.WorkOrderRelatedRecords.Fields.ActivityDate.ToString)
         cmd.AddRawSQLText(" DESC")
         Using cmdRead As System.Data.Common.DbCommand = cmd.BuildDbCommand(True)
             associationGuid = GuidHelper.ObjectToGuid(dh.DB.ExecuteScalar(cmdRead))

@@ -88,7 +88,7 @@ Partial Public Class WorkOrderMain
             ' mc_posParamBASGuid and mc_posParamGuid rely on this order, so reordering these
             ' calls means updating both positions.
             Dim bldrCommand As New DAOHelper.DAOCommandBuilder(helperDAO)
-            Dim strFnBillingAssignmentGuid As String = schRelated.Fn(Unique.CAIRS.Common.Schema.WorkOrderRelatedRecords.Fields.BillingAssignmentsGUID, False)
+            Dim strFnBillingAssignmentGuid As String = schRelated.Fn(Unique.CAIRS.Common.Schema.WorkOrderRelatedRecords.Fields.BilledAssignmentGUID, False)
             Dim strFnGuid As String = schRelated.Fn(Unique.CAIRS.Common.Schema.WorkOrderRelatedRecords.Fields.GUID, False)
             bldrCommand.AddRawSQLText("UPDATE ")
             bldrCommand.AddRawSQLText(schRelated.TableName)

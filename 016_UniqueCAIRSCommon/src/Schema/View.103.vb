@@ -55,10 +55,6 @@ Namespace Schema
                 DataValue
                 DataDescription
                 SortOrder
-                FieldName
-                SqlValue
-                DisplayName
-                WorkFlowFieldId
             End Enum
         End Class
 

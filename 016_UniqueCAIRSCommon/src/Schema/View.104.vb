@@ -207,24 +207,6 @@ Namespace Schema
                 Order_Trouble_Misc_30
                 Description
                 Portal_Request
-                RecordGuid
-                BillingAccountGuid
-                HierarchyGUID
-                FacilityGUID
-                WorkOrderDescription
-                PortalRequest
-                ContactName
-                ContactPhone
-                GeneralOrderMiscellaneous1
-                GeneralOrderMiscellaneous2
-                GeneralOrderMiscellaneous3
-                GeneralOrderMiscellaneous4
-                GeneralOrderMiscellaneous5
-                GeneralOrderMiscellaneous6
-                GeneralOrderMiscellaneous7
-                GeneralOrderMiscellaneous8
-                GeneralOrderMiscellaneous9
-                GeneralOrderMiscellaneous10
                 FK_Hidden1
                 GeneralTaskGUID
             End Enum

@@ -128,25 +128,9 @@ Namespace Schema
               First_Name
               User_Job_Title
               AttnMsg
-              WorkCenterLGGUID
-              CurrentStatus
-              UserGUID
-              TimeFrame
               HasChanged
-              ControlKeyGUID
-              UserName
-              FirstName
-              LastName
-              JobTitle
-              Name
               DisplayName
-              WorkCenterStatus
               CreatedBy_EmailAddress
-              SentToUser
-              OptionalWorkCenter
-              AttentionString
-              Sequence
-              WorkOrderID
           End Enum
       End Class
    End Class

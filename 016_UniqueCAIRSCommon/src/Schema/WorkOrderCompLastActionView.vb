@@ -152,21 +152,7 @@ Partial Public Class View
             ModelState_Size
             GUID
             AltGUID
-            CollabID
-            CollabType
-            SetMainLong
-            WOTTableName
-            WorkOrderCompGuid
-            RetrieveModelState
-            LastActionDescription
-            ActionKey
-            Action
-            ActionDate
-            AltComponentGUID
-            Component
             ActivityGUID
-            ComponentGUID
-            WorkOrderID
         End Enum
     End Class
 End Class

@@ -203,20 +203,6 @@ Namespace Schema
 		    BilledAssignmentGUID
 		    AltGUID
 		    Component_Number_or_Name
-		    ChildRecordTypeFK
-		    WorkOrderID
-		    RelatedRecordID
-		    ActionGUID
-		    ActionDate
-		    RelatedRecordTypeId
-		    BilledPrimaryGuid
-		    DirectoryLineGUID
-		    KeyName
-		    BillingAssignmentsGUID
-		    RelatedRecordGUID
-		    ComponentAddedDate
-		    AltRelatedRecordGuid
-		    ComponentName
 		End Enum
 	End Class
 
