@@ -150,13 +150,13 @@ Public Class WorkFlowMain
         Dim MasterSearchGroup As New Unique.Utilities.Search.Group()
         If p_modelState.HashTable.Contains("GUID") Then
             wfGUID = CType(p_modelState.HashTable("GUID"), Guid)
-            ' The time frame is read from the key named by the view's TimeFrame column. If that
+            ' The time frame is read from the key named by the view's Time_Frame column. If that
             ' key is missing, the Hashtable gives Nothing and CType turns it into 0, so the filter
             ' silently becomes time frame 0.
-            TimeFrame = CType(p_modelState.HashTable(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.TimeFrame)), Byte)
+            TimeFrame = CType(p_modelState.HashTable(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.Time_Frame)), Byte)
             MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.WorkFlowGUID), _
             "=", wfGUID, DbType.Guid))
-            MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.TimeFrame), _
+            MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowWorkCenterView.Fields.Time_Frame), _
             "=", TimeFrame, DbType.Byte))
         End If
 
@@ -220,7 +220,7 @@ Public Class WorkFlowMain
         ' As in Do_ListComponents, "GUID" is a work-centre GUID and it is the only filter applied.
         If p_modelState.HashTable.Contains("GUID") Then
             WorkCenter = CType(p_modelState.HashTable("GUID"), Guid)
-            MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowDataFieldsView.Fields.WorkCenterGUID), _
+            MasterSearchGroup.AddItemToSearch(New Unique.Utilities.Search.Item(o.Fn(Common.Schema.View.WorkFlowDataFieldsView.Fields.WorkFlowWorkCenterAssocGUID), _
             "=", WorkCenter, DbType.Guid))
         End If
 

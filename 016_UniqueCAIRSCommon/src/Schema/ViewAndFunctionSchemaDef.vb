@@ -93,7 +93,6 @@ Namespace Schema
                 Time_Frame
                 Optional_Stop
                 PositionInTimeFrame
-                TimeFrame
             End Enum
         End Class
 
@@ -229,7 +228,6 @@ Namespace Schema
                 Field_Name
                 Required
                 Position
-                WorkCenterGUID
             End Enum
         End Class
 
