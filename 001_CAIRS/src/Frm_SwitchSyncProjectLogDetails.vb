@@ -50,8 +50,8 @@ Public Class Frm_SwitchSyncProjectLogDetails
         ' Bands(1) exists because the details child band is added when the tree controller is
         ' created. Both timestamp columns get the "g" format (short date and time), and this is
         ' reapplied every time data loads.
-        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SwitchSyncLog.Fields.SwitchSyncLogTimestamp.ToString() ).Format = "g"
-        TreeController.UltraGridRef.DisplayLayout.Bands(1).Columns(SwitchSyncLogDetails.Fields.Timestamp.ToString).Format = "g"
+        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SwitchSyncLog.Fields.Date_Time.ToString() ).Format = "g"
+        TreeController.UltraGridRef.DisplayLayout.Bands(1).Columns(SwitchSyncLogDetails.Fields.Time_of_Message.ToString).Format = "g"
 
     End Sub
 

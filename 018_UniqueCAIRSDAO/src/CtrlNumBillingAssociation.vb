@@ -84,8 +84,8 @@ Public Class CtrlNumBillingAssociation
     If (Not TcoGuid = Guid.Empty AndAlso Not m_OrgGuid = Guid.Empty) Then
       If (Not m_BACGUID = Guid.Empty) Then
         Dim newRow As DataRow = dtAssoc.NewRow
-        newRow(m_schCNBillAssc.Fn(Schema.ControlNumberBillingAssoc.Fields.CtlNumBillGuid)) = Guid.NewGuid
-        newRow(m_schCNBillAssc.Fn(Schema.ControlNumberBillingAssoc.Fields.CtlNumGuid)) = TcoGuid
+        newRow(m_schCNBillAssc.Fn(Schema.ControlNumberBillingAssoc.Fields.GUID)) = Guid.NewGuid
+        newRow(m_schCNBillAssc.Fn(Schema.ControlNumberBillingAssoc.Fields.TCOGUID)) = TcoGuid
         newRow(m_schCNBillAssc.Fn(Schema.ControlNumberBillingAssoc.Fields.OrgGuid)) = m_OrgGuid
         newRow(m_schCNBillAssc.Fn(Schema.ControlNumberBillingAssoc.Fields.BACGuid)) = m_BACGUID
         dtAssoc.Rows.Add(newRow)

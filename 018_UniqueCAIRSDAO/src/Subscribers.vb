@@ -895,9 +895,9 @@ Public Class Subscribers : Inherits DAOBase
                                                      tcoSubs.TableName, _
                                                      tcoSubs.Fn(TCOSubscribers.Fields.TCOGUID)))
         Dim foundSubGroup As New Group(SearchOperator.AND)
-        foundSubGroup.AddItemToSearch(New Item(tcoSubs.Fn(TCOSubscribers.Fields.SubGUID, True), _
+        foundSubGroup.AddItemToSearch(New Item(tcoSubs.Fn(TCOSubscribers.Fields.SubscriberGUID, True), _
                                                "=", _
-                                               tcoSubs.Fn(TCOSubscribers.Fields.SubGUID), _
+                                               tcoSubs.Fn(TCOSubscribers.Fields.SubscriberGUID), _
                                                subGUID, _
                                                DbType.Guid))
 

@@ -282,12 +282,12 @@ Public Class SwitchSyncLog
 	Private Sub Do_ListDetails(ByVal p_modelState As ModelState)
 		Dim logDetailSchema As New Unique.CAIRS.Common.Schema.SwitchSyncLogDetails
 
-		' Detail rows come newest first by Time_Date_Stamp and are filtered on their
+		' Detail rows come newest first by Time_of_Message and are filtered on their
 		' SwitchSyncLogGUID.
 		MyBase.DoList(p_modelState,
 		 "SwitchSyncLog.List.Details",
 		 logDetailSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLogDetails.Fields.SwitchSyncLogGUID),
-		 " ORDER BY " & logDetailSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLogDetails.Fields.Time_Date_Stamp) & " DESC ")
+		 " ORDER BY " & logDetailSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLogDetails.Fields.Time_of_Message) & " DESC ")
 	End Sub
 
 	Friend Sub UpdateSyncDetails(ByVal syncLogGuid As Guid, ByVal updateText As String, Optional ByVal performance As PerformanceWatch = Nothing)

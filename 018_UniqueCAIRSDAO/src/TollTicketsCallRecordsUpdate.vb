@@ -608,7 +608,7 @@ Public Class TollTicketsCallRecordsUpdate
         Dim objBAC As New Schema.ControlNumberBillingAssoc
         If dtCNBA.Rows.Count > 0 Then
             BACGUID = GuidHelper.ObjectToGuid(dtCNBA.Rows(0)(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.BACGUID, False)))
-            OrgGUID = GuidHelper.ObjectToGuid(dtCNBA.Rows(0)(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.OrganizationGUID, False)))
+            OrgGUID = GuidHelper.ObjectToGuid(dtCNBA.Rows(0)(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.OrgGUID, False)))
         Else
             'Default to the VIP tco group. Make sure VIP group is correctly defined for this user.
             Dim oTCOMain As New TCOMain
@@ -622,7 +622,7 @@ Public Class TollTicketsCallRecordsUpdate
 
                 If dtCNBA.Rows.Count > 0 Then
                     BACGUID = GuidHelper.ObjectToGuid(dtCNBA.Rows(0)(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.BACGUID, False)))
-                    OrgGUID = GuidHelper.ObjectToGuid(dtCNBA.Rows(0)(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.OrganizationGUID, False)))
+                    OrgGUID = GuidHelper.ObjectToGuid(dtCNBA.Rows(0)(objBAC.Fn(Schema.ControlNumberBillingAssoc.Fields.OrgGUID, False)))
                 Else
                     ' Nothing in this class catches this before
                     ' ProcessTollTickets_UpdateCallRecord, so it ends the run there and the

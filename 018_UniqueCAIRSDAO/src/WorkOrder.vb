@@ -690,7 +690,7 @@ Public Class WorkOrder
         Dim errorMsg As String = ""
         ''= get the dataset, we only need the GUID column
         Dim dbCmdBuilder As New DAOHelper.DAOCommandBuilder(daoHelper)
-        dbCmdBuilder.AddRawSQLText("SELECT " & mRelatedModelstates.Fn(WorkOrderRelatedModelStates.Fields.GUID, False))
+        dbCmdBuilder.AddRawSQLText("SELECT " & mRelatedModelstates.Fn(WorkOrderRelatedModelStates.Fields.RelatedRecordGUID, False))
         dbCmdBuilder.AddRawSQLText(" FROM " & mRelatedModelstates.TableName)
         ' Only the GUID column is selected, because each model state is loaded separately in
         ' the loop by its GUID.
@@ -983,10 +983,10 @@ Public Class WorkOrder
         Dim serializeHelper As New Utilities.Serialize
         '== Note, we re-use the schema field values because they are aliased and so are the same for every table
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
-        dac.AddRawSQLText("SELECT " & schemaFields.Fn(WorkOrderRelatedModelStates.Fields.ModelState, False))
+        dac.AddRawSQLText("SELECT " & schemaFields.Fn(WorkOrderRelatedModelStates.Fields.ModelStateHash, False))
         dac.AddRawSQLText(" FROM " & schemaFields.TableName)
         dac.AddRawSQLText(" WHERE ")
-        dac.AddRawSQLText(schemaFields.TableName & "." & schemaFields.Fn(WorkOrderRelatedModelStates.Fields.GUID, False))
+        dac.AddRawSQLText(schemaFields.TableName & "." & schemaFields.Fn(WorkOrderRelatedModelStates.Fields.RelatedRecordGUID, False))
         ' relatedRecordGUID is a Guid, so the concatenated literal can hold only its
         ' hex-and-dash text.
         dac.AddRawSQLText("='" & relatedRecordGUID.ToString & "'")
@@ -1003,18 +1003,18 @@ Public Class WorkOrder
         Dim serializeHelper As New Utilities.Serialize
         '== Get the contents of the model state into a byte array
         Dim contents As Byte() = serializeHelper.SerializeBinary(p_modelState)
-        ' The byte length is stored alongside the blob in StateSize. For example, a 2048-byte
+        ' The byte length is stored alongside the blob in ModelStateSize. For example, a 2048-byte
         ' serialized state stores 2048.
         Dim size As Integer = contents.Length
         '== Note, we re-use the schema field values because they are aliased and so are the same for every table
         Dim dac As New DAOHelper.DAOCommandBuilder(daoHelper)
         dac.AddRawSQLText("UPDATE " & schemaFields.TableName)
         dac.AddRawSQLText(" SET ")
-        dac.AddSQLExpression(schemaFields.Fn(WorkOrderRelatedModelStates.Fields.ModelState, False), "=", contents, DbType.Binary)
+        dac.AddSQLExpression(schemaFields.Fn(WorkOrderRelatedModelStates.Fields.ModelStateHash, False), "=", contents, DbType.Binary)
         dac.AddRawSQLText(",")
-        dac.AddSQLExpression(schemaFields.Fn(WorkOrderRelatedModelStates.Fields.StateSize, False), "=", size, DbType.Int32)
+        dac.AddSQLExpression(schemaFields.Fn(WorkOrderRelatedModelStates.Fields.ModelStateSize, False), "=", size, DbType.Int32)
         dac.AddRawSQLText(" WHERE ")
-        dac.AddSQLExpression(schemaFields.Fn(WorkOrderRelatedModelStates.Fields.GUID, False), "=", relatedRecordGUID, DbType.Guid)
+        dac.AddSQLExpression(schemaFields.Fn(WorkOrderRelatedModelStates.Fields.RelatedRecordGUID, False), "=", relatedRecordGUID, DbType.Guid)
 
         Dim dbc As DbCommand = dac.BuildDbCommand(True)
         Dim cnt As Integer = daoHelper.DB.ExecuteNonQuery(dbc)

@@ -188,9 +188,6 @@ Partial Public Class ControlNumberBillingAssoc
         BillingOrganization
         AccountNumber
         BillingOrganizationGuid
-        CtlNumBillGuid
-        CtlNumGuid
-        OrganizationGUID
     End Enum
 End Class
 End Namespace

@@ -141,7 +141,6 @@ Partial Public Class SwitchSyncLog
 
     Public Enum Fields
         GUID
-        SwitchSyncLogTimestamp
         SwitchSyncLogGUID
         Date_Time
         SyncStatus

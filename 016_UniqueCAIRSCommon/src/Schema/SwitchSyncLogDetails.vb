@@ -107,8 +107,6 @@ Partial Public Class SwitchSyncLogDetails
 
     Public Enum Fields
         SwitchSyncLogGUID
-        Timestamp
-        Time_Date_Stamp
         Time_of_Message
         Details
     End Enum

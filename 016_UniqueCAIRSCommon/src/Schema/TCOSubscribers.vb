@@ -125,7 +125,6 @@ Namespace Schema
 		    GUID
 		    TCOGUID
 		    SubscriberGUID
-		    SubGUID
 		End Enum
 	End Class
 End Namespace

@@ -295,9 +295,6 @@ Namespace Schema
 		    RelatedRecordGUID
 		    ModelStateHash
 		    ModelStateSize
-		    GUID
-		    ModelState
-		    StateSize
 		End Enum
 	End Class
 
