@@ -303,7 +303,7 @@ Public Class WorkProjectPackageFields
         'Get DataType for Custom Field
         '******************************************************
         sql.AddRawSQLText("SELECT ")
-        sql.AddRawSQLText(schWorkFlowCustomField.Fn(UNI.Schema.WorkFlowCustomField.Fields.FieldDataTypeCode, False))
+        sql.AddRawSQLText(schWorkFlowCustomField.Fn(UNI.Schema.WorkFlowCustomField.Fields.Field_Type, False))
         sql.AddRawSQLText(" FROM ")
         sql.AddRawSQLText(schWorkFlowCustomField.TableName)
         sql.AddRawSQLText(" WHERE ")
@@ -369,18 +369,18 @@ Public Class WorkProjectPackageFields
                                 ' that creates the table is flagged as a dropdown here.
                                 If Not dataset_AllDropdownTables.Tables.Contains(dropDownTableName) Then
                                     Dim schemaValues As New UNI.Schema.WorkFlowCustomDropDownValues
-                                    Dim strPARENTGUIDFIELDNAME As String = schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.WorkFlowCustomFieldGUID, False)
-                                    Dim strVALUEFIELDNAME As String = schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.Value, False)
-                                    Dim strSORTFIELDNAME As String = schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.TableOrder, False)
+                                    Dim strPARENTGUIDFIELDNAME As String = schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.CustomField_GUID, False)
+                                    Dim strVALUEFIELDNAME As String = schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.DataValue, False)
+                                    Dim strSORTFIELDNAME As String = schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.DataDescription, False)
 
                                     '*************************************************************************
                                     'to table of all displayed drop down table details for current object
                                     '*************************************************************************
                                     Dim srcCriteria As New utils.Search.Item(strPARENTGUIDFIELDNAME, "=", workFlowFieldGuid, DbType.Guid, "", utils.Search.SimpleSqlFunctionType.None)
-                                    ' Values are exposed as ValueKEY and TableOrder as DataVALUE,
-                                    ' sorted by SortValue and then TableOrder.
+                                    ' Values are exposed as ValueKEY and descriptions as DataVALUE,
+                                    ' sorted by SortOrder and then DataDescription.
                                     Dim tbl As DataTable = MyBase.DoSelectWithoutDisplay(schemaValues.TableName, srcCriteria, _
-                                        False, String.Concat(" ORDER BY ", schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.SortValue, False), ",", strSORTFIELDNAME), _
+                                        False, String.Concat(" ORDER BY ", schemaValues.Fn(UNI.Schema.WorkFlowCustomDropDownValues.Fields.SortOrder, False), ",", strSORTFIELDNAME), _
                                         0, String.Concat(strVALUEFIELDNAME, " AS ValueKEY,", strSORTFIELDNAME, " AS DataVALUE"), Nothing, False)
                                     tbl.TableName = dropDownTableName
                                     dataset_AllDropdownTables.Tables.Add(tbl)

@@ -165,7 +165,6 @@ Namespace Schema
             FieldType
             DataType
             RecordKEY
-            FieldDataTypeCode
             Sequence
             CustomFieldValue
         End Enum
@@ -266,10 +265,6 @@ Namespace Schema
             SortOrder
             CustomFieldId
             DisplayOrder
-            WorkFlowCustomFieldGUID
-            Value
-            TableOrder
-            SortValue
             DisplayKey
         End Enum
     End Class
