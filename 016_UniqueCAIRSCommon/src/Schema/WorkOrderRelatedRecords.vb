@@ -203,20 +203,6 @@ Namespace Schema
 		    BilledAssignmentGUID
 		    AltGUID
 		    Component_Number_or_Name
-		    ChildRecordTypeFK
-		    WorkOrderID
-		    RelatedRecordID
-		    ActionGUID
-		    ActionDate
-		    RelatedRecordTypeId
-		    BilledPrimaryGuid
-		    DirectoryLineGUID
-		    KeyName
-		    BillingAssignmentsGUID
-		    RelatedRecordGUID
-		    ComponentAddedDate
-		    AltRelatedRecordGuid
-		    ComponentName
 		End Enum
 	End Class
 
@@ -309,9 +295,6 @@ Namespace Schema
 		    RelatedRecordGUID
 		    ModelStateHash
 		    ModelStateSize
-		    GUID
-		    ModelState
-		    StateSize
 		End Enum
 	End Class
 
