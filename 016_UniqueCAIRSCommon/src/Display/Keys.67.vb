@@ -516,6 +516,7 @@ Namespace Display
 
 
                 Public Overrides Sub Fill(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
+                    displaySchema.SourceSchema = SchemaRef
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.Interface411_ColumnMapping.Fields.GUID), IsReadonly.ForExistingRecords, SchemaRef.TableName, Visibility.FalseValue)
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, SchemaRef(Schema.Interface411_ColumnMapping.Fields.Interface411GUID), IsReadonly.ForExistingRecords, SchemaRef.TableName, Visibility.FalseValue)
                     ' Sort_Index, Table_Name and Field_Name stay editable even on existing
