@@ -1839,8 +1839,8 @@ Public Class DropDowns
            sqlBuilder.AddRawSQLText(wf.Fn(Schema.WorkFlowMain.Fields.WorkFlow_Name) & " as DataVALUE")
            sqlBuilder.AddRawSQLText(" FROM " & wf.TableName)
            sqlBuilder.AddRawSQLText(" WHERE ")
-           ' Only non-custom workflows are offered.
-           sqlBuilder.AddSQLExpression(wf.Fn(Schema.WorkFlowMain.Fields.IsCustomWorkflow), "=", False, DbType.Boolean)
+           ' Only order work flows are offered: a package starts a work order.
+           sqlBuilder.AddSQLExpression(wf.Fn(Schema.WorkFlowMain.Fields.IsTroubleWorkFlow), "=", False, DbType.Boolean)
            ddName = "DropDown_" & p_colname
 
            dataAdapter.SelectCommand = sqlBuilder.BuildDbCommand(True)

@@ -139,7 +139,6 @@ Namespace Schema
             Disabled
             IsTroubleWorkFlow
             DaysToCompletion
-            IsCustomWorkflow
         End Enum
     End Class
 End Namespace
