@@ -412,7 +412,7 @@ Namespace Schema
 					Dim bldMeta As ICommandBuilder = daoMan.CreateCommandBuilder
 					bldMeta.AddSelectClause()
 					Dim fieldList As New List(Of DAODataCommand.ISelectField)
-					fieldList.Add(DAODataCommand.SelectField.CreateMatching(sch.Listing.FnGUID))
+					fieldList.Add(DAODataCommand.SelectField.CreateMatching(sch.Listing.FnGUID(True)))
 					fieldList.Add(DAODataCommand.SelectField.CreateMatching(sch.Listing.FnDirectoryNumber))
 					' NumberType is selected through an expression built from the
 					' NumberPlanListing.NumberType enum rather than as the raw column.
@@ -449,7 +449,7 @@ Namespace Schema
 					' SQL.
 					bldMeta.AddSQLExpression(sch.Listing.FnNumberPlanGUID, "=", numberPlanGuid, DbType.Guid)
 					bldMeta.AddOrClause()
-					bldMeta.AddSQLExpression(sch.Listing.FnGUID, "=", separateGUID, DbType.Guid)
+					bldMeta.AddSQLExpression(sch.Listing.FnGUID(True), "=", separateGUID, DbType.Guid)
 
 					' The command is disposed when the Using block ends, including on the Return.
 					' The filled table is named after the listing table.
@@ -467,8 +467,8 @@ Namespace Schema
 				''' </summary>
 				Private Function CreateStatusFieldSql(sch As QuerySchema) As String
 					Dim sql As String = $"
-        CASE WHEN {sch.Directory.FnGUID} IS NULL THEN 'Available'
-        WHEN {sch.Button.FnGUID} IS NULL THEN 'Linked'
+        CASE WHEN {sch.Directory.FnGUID(True)} IS NULL THEN 'Available'
+        WHEN {sch.Button.FnGUID(True)} IS NULL THEN 'Linked'
         ELSE 'Assigned' END "
 					Return sql
 				End Function
@@ -506,8 +506,8 @@ Namespace Schema
 		(
 			SELECT ',' + {sch.Site.FnSite(False)} AS [text()] 
 			FROM {sch.AssocSite.TableOrViewName}
-				INNER JOIN {sch.Site.TableOrViewName} ON {sch.AssocSite.FnSiteGUID} = {sch.Site.FnGUID}
-			WHERE {sch.AssocSite.FnNumberPlanGUID} = {sch.Main.FnGUID}
+				INNER JOIN {sch.Site.TableOrViewName} ON {sch.AssocSite.FnSiteGUID} = {sch.Site.FnGUID(True)}
+			WHERE {sch.AssocSite.FnNumberPlanGUID} = {sch.Main.FnGUID(True)}
 			ORDER BY {sch.Site.FnSite(False)}
 			FOR XML PATH ('')
 		)
@@ -525,8 +525,8 @@ Namespace Schema
 		(
 			SELECT ',' + {sch.Switch.FnSwitchName(False)} AS [text()] 
 			FROM {sch.AssocSwitch.TableOrViewName}
-				INNER JOIN {sch.Switch.TableOrViewName} ON {sch.AssocSwitch.FnSwitchGUID} = {sch.Switch.FnGUID}
-			WHERE {sch.AssocSwitch.FnNumberPlanGUID} = {sch.Main.FnGUID}
+				INNER JOIN {sch.Switch.TableOrViewName} ON {sch.AssocSwitch.FnSwitchGUID} = {sch.Switch.FnGUID(True)}
+			WHERE {sch.AssocSwitch.FnNumberPlanGUID} = {sch.Main.FnGUID(True)}
 			ORDER BY {sch.Switch.FnSwitchName(False)}
 			FOR XML PATH ('')
 		)

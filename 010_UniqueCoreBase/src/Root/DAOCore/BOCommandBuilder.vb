@@ -497,14 +497,14 @@ Namespace Root.DAOCore
             joinBuilder.AddFullOuterJoin(firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName)
         End Sub
         Public Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, _
-            ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddInnerJoin
+            ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddInnerJoin
 
 
             Dim joinBuilder As New DAOSqlJoin(m_sqlBuilder)
             joinBuilder.AddInnerJoin(firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)
         End Sub
         Public Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, _
-            ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddLeftOuterJoin
+            ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddLeftOuterJoin
 
             Dim joinBuilder As New DAOSqlJoin(m_sqlBuilder)
             joinBuilder.AddLeftOuterJoin(firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)

@@ -892,10 +892,10 @@ Friend Class DAOCommandBuilder
     Public Sub AddFullOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, ByVal includeFirstTable As Boolean, Optional ByVal secondTableNewName As String = Nothing) Implements ICommandBuilderBase.AddFullOuterJoin
         m_sqlHelper.Join.AddFullOuterJoin(firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName)
     End Sub
-    Public Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddInnerJoin
+    Public Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddInnerJoin
         m_sqlHelper.Join.AddInnerJoin(firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)
     End Sub
-    Public Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddLeftOuterJoin
+    Public Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional ByVal useNoLock As Boolean = False) Implements ICommandBuilderBase.AddLeftOuterJoin
         m_sqlHelper.Join.AddLeftOuterJoin(firstTable, firstField, secondTable, secondField, includeFirstTable, secondTableNewName, useNoLock)
     End Sub
     Public Sub AddRightOuterJoin(ByVal firstTable As String, ByVal firstField As String, ByVal secondTable As String, ByVal secondField As String, ByVal includeFirstTable As Boolean, Optional ByVal secondTableNewName As String = Nothing) Implements ICommandBuilderBase.AddRightOuterJoin

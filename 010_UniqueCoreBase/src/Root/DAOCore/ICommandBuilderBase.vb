@@ -113,9 +113,9 @@ Namespace Root.DAOCore
         ''' secondTableNewName renames the joined table.
         ''' </summary>
         Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, _
-                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
+                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
         Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, _
-                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
+                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
         ''' <summary>
         ''' Right and full outer joins have no useNoLock option, while inner and left joins do.
         ''' </summary>
