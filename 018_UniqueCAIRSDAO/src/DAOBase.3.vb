@@ -2229,7 +2229,7 @@ Partial Public Class DAOBase
         Public Property BilledAssignmentSiteNameField() As String
             Get
                 If m_billedAssignmentSiteNameField = String.Empty Then
-                    Return Schema.SetMain.Fields.Site.ToString
+                    Return Schema.SetMain.Fields.SiteGUID.ToString
                 Else
                     Return m_billedAssignmentSiteNameField
                 End If
