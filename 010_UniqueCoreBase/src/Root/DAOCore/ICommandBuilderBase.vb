@@ -109,7 +109,7 @@ Namespace Root.DAOCore
         ''' </summary>
         Sub AddRowNumber(ByVal lstPartitionBy As List(Of String), ByVal lstOrderBy As List(Of DAODataCommand.SortItem), ByVal nameAs As String)
         ''' <summary>
-        ''' includeFirstTable controls whether firstTable is written into the join.
+        ''' includeFirstTable controls whether firstTable is written into the join; left out, it is written when the join follows FROM.
         ''' secondTableNewName renames the joined table.
         ''' </summary>
         Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, _
