@@ -109,13 +109,13 @@ Namespace Root.DAOCore
         ''' </summary>
         Sub AddRowNumber(ByVal lstPartitionBy As List(Of String), ByVal lstOrderBy As List(Of DAODataCommand.SortItem), ByVal nameAs As String)
         ''' <summary>
-        ''' includeFirstTable controls whether firstTable is written into the join.
+        ''' includeFirstTable controls whether firstTable is written into the join; left out, it is written when the join follows FROM.
         ''' secondTableNewName renames the joined table.
         ''' </summary>
         Sub AddInnerJoin(ByVal firstTable As String, ByVal firstField As String, _
-                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
+                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
         Sub AddLeftOuterJoin(ByVal firstTable As String, ByVal firstField As String, _
-                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean = False, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
+                    ByVal secondTable As String, ByVal secondField As String, Optional ByVal includeFirstTable As Boolean? = Nothing, Optional ByVal secondTableNewName As String = Nothing, Optional useNoLock As Boolean = False)
         ''' <summary>
         ''' Right and full outer joins have no useNoLock option, while inner and left joins do.
         ''' </summary>
