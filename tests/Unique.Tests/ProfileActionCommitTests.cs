@@ -23,13 +23,16 @@ namespace Unique.Tests
                 CREATE TABLE [SystemRecordReference] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [UserGUID] uniqueidentifier NULL, [SchemaKey] nvarchar(255) NOT NULL,
                     [LookupKey] nvarchar(1024) NOT NULL, [AddSource] tinyint NOT NULL, [CreateDateTime] datetime NOT NULL);
                 CREATE TABLE [SystemDataChange] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [SystemRecordReferenceGUID] uniqueidentifier NOT NULL, [UserGUID] uniqueidentifier NOT NULL,
-                    [ActivityDateTime] datetime NOT NULL, [ChangeType] tinyint NOT NULL, [ChangeSource] tinyint NOT NULL, [ChangeStatus] tinyint NOT NULL);
+                    [ActivityDateTime] datetime NOT NULL, [ChangeType] tinyint NOT NULL, [ChangeSource] tinyint NOT NULL, [ChangeStatus] tinyint NOT NULL, [VersionStamp] rowversion);
                 CREATE TABLE [SystemDataChangeDetail] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [SystemDataChangeGUID] uniqueidentifier NOT NULL, [Field_Name] nvarchar(100) NULL,
-                    [Value] nvarchar(max) NULL, [Raw_Value] nvarchar(max) NULL, [Original_Value_Before_Update] nvarchar(max) NULL, [Original_Raw_Value_Before_Update] nvarchar(max) NULL,
+                    [Caption] nvarchar(255) NULL, [Value] nvarchar(max) NULL, [Raw_Value] nvarchar(max) NULL, [Original_Value_Before_Update] nvarchar(max) NULL, [Original_Raw_Value_Before_Update] nvarchar(max) NULL,
                     [OldGUID] uniqueidentifier NULL, [NewGUID] uniqueidentifier NULL);
                 CREATE TABLE [SystemPendingEdit] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY, [UserGUID] uniqueidentifier NOT NULL, [SystemRecordReferenceGUID] uniqueidentifier NOT NULL,
                     [RootGUID] uniqueidentifier NULL, [FieldName] nvarchar(100) NOT NULL, [LastModifiedDateTime] datetime NOT NULL, [JSONData] nvarchar(max) NULL,
-                    [SystemBulkEditGUID] uniqueidentifier NULL, [CellError] nvarchar(max) NULL)");
+                    [SystemBulkEditGUID] uniqueidentifier NULL, [CellError] nvarchar(max) NULL);
+                CREATE TABLE [BulkEditDataChangeAssoc] ([SystemBulkEditGUID] uniqueidentifier NOT NULL, [SystemDataChangeGUID] uniqueidentifier NOT NULL);
+                INSERT INTO SystemMetadataMain (MetadataCategory, MetadataKey, Caption, JSONStandard) VALUES (1, 'ProfileActionAssoc', 'Profile action',
+                    '{""Key"":""ProfileActionAssoc"",""FieldList"":[{""Name"":""GUID"",""DataType"":""Guid""},{""Name"":""Enabled"",""DataType"":""Boolean""}]}')");
         }
 
         private object Scalar(string sql)
@@ -52,6 +55,8 @@ namespace Unique.Tests
 
             Assert.True((bool)Scalar($"SELECT Enabled FROM ProfileActionAssoc WHERE GUID = '{row}'"));
             Assert.Equal(0, (int)Scalar($"SELECT COUNT(*) FROM SystemPendingEdit WHERE UserGUID = '{user.UserGUID}'"));
+            // The record system writes the history on a task the save does not wait for.
+            for (int i = 0; i < 100 && Scalar("SELECT COUNT(*) FROM SystemDataChangeDetail").Equals(0); i++) System.Threading.Thread.Sleep(100);
             Assert.Equal("1", Scalar($"SELECT Value FROM SystemDataChangeDetail WHERE Field_Name = 'Enabled'"));
             Assert.Equal("ProfileActionAssoc-" + Unique.Meta.RecordSystem.BaseRecord.GetEncodedId(row.ToString()),
                 Scalar($"SELECT LookupKey FROM SystemRecordReference WHERE GUID = '{row}'"));

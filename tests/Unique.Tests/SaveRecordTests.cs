@@ -102,6 +102,26 @@ namespace Unique.Tests
         }
 
         [Fact]
+        public void TheCustomRecordSaveGoesThroughTheRecordSystem()
+        {
+            Guid category = Guid.NewGuid();
+            MetadataDatabase.Execute(_db.ConnectionString, $@"IF OBJECT_ID('NoteCategory') IS NULL CREATE TABLE [NoteCategory] ([GUID] uniqueidentifier NOT NULL PRIMARY KEY,
+                    [CategoryName] nvarchar(255) NULL, [SchemaKey] nvarchar(255) NULL, [NoteTemplateHTML] nvarchar(max) NULL);
+                IF NOT EXISTS (SELECT 1 FROM SystemMetadataMain WHERE MetadataKey = 'NoteCategory') INSERT INTO SystemMetadataMain (MetadataCategory, MetadataKey, Caption, JSONStandard)
+                    VALUES (1, 'NoteCategory', 'Note category', '{{""Key"":""NoteCategory"",""FieldList"":[{{""Name"":""GUID"",""DataType"":""Guid""}},{{""Name"":""CategoryName"",""DataType"":""String"",""Caption"":""Category name""}}]}}');
+                INSERT INTO NoteCategory (GUID, CategoryName, SchemaKey) VALUES ('{category}', 'Billing', 'Note')");
+            MetadataCache.Instance.SchemaCache = null;
+            var old = new DTO.Table.NoteCategory.DTOBasic { GUID = category, CategoryName = "Billing", SchemaKey = "Note" };
+            var edited = old.Copy();
+            edited.CategoryName = "Invoices";
+
+            new Meta.Custom.NoteCategory(edited, _user).EditRecord(edited, old, category);
+
+            Assert.Equal("Invoices", Scalar($"SELECT CategoryName FROM NoteCategory WHERE GUID = '{category}'"));
+            Assert.Equal("Category name", AwaitHistory($"SELECT d.Caption FROM SystemDataChangeDetail d JOIN SystemDataChange c ON c.GUID = d.SystemDataChangeGUID WHERE c.SystemRecordReferenceGUID = '{category}'"));
+        }
+
+        [Fact]
         public void AnEditWithACellErrorStopsTheSaveBeforeAnyUpdate()
         {
             Guid note = NewNote("kept");

@@ -21,9 +21,10 @@ namespace Unique.Meta.SystemLibrary
     /// Stages and saves user changes of records: the fields of a record being created wait in
     /// SystemPendingNew under their SystemNewRecordReference, the edits of an existing record in
     /// SystemPendingEdit under the record's SystemRecordReference (whose GUID is the record's
-    /// GUID). A save writes the record and its history (SystemDataChange with one
+    /// GUID). A new record's save writes the record and its history (SystemDataChange with one
     /// SystemDataChangeDetail per field) and removes what it saved from the pending tables, all in
-    /// one transaction. The rights checked are those of the table's action classes (see
+    /// one transaction; the edits of an existing record are saved by the record system
+    /// (RecordSystem.SaveRecord). The rights checked are those of the table's action classes (see
     /// UserHasPermissionToPerformAction).
     /// </summary>
     public static partial class RecordLibrary
@@ -143,7 +144,7 @@ namespace Unique.Meta.SystemLibrary
         /// Stages one field edit of an existing record (change.RecordGUID of the table
         /// change.RecordType, saved under change.RootGUID) for the user, replacing the user's
         /// earlier staged edit of the field. The record gets its SystemRecordReference row if it
-        /// has none. The UPDATE right is checked when the edit is saved (SaveRecord).
+        /// has none. Nothing is checked here.
         /// </summary>
         public static void SavePendingChange(MetaChange change, UserPrivileges userPrivs)
         {
@@ -169,60 +170,15 @@ namespace Unique.Meta.SystemLibrary
         }
 
         /// <summary>
-        /// Saves the user's staged edits under the root of each request (RootGUID, else
-        /// RecordGUID): each field is set to its new raw value (the shown value where it has no
-        /// raw one) by the table's key field, and gets a history entry. Throws, saving nothing,
-        /// when the user lacks the UPDATE right of a table edited or an edit carries a cell error.
+        /// Saves the user's staged edits under the root of each request: each request goes to the
+        /// record system's save (RecordSystem.SaveRecord), which writes the edits, keeps a failed
+        /// one staged with its error and logs the history.
         /// </summary>
         public static void SaveRecord(List<MetaChange> saveRequest, UserPrivileges userPrivs)
         {
             foreach (MetaChange request in saveRequest)
             {
-                Guid rootGuid = request.RootGUID.HasValue && request.RootGUID != Guid.Empty ? request.RootGUID.Value : request.RecordGUID.Value;
-                List<PendingEditRow> edits = DatabaseCalls.GenericFetch<PendingEditRow>(Sql.Builder.Append(@"SELECT SystemPendingEdit.SystemRecordReferenceGUID, SystemRecordReference.SchemaKey,
-                        SystemPendingEdit.FieldName, SystemPendingEdit.JSONData, SystemPendingEdit.CellError
-                    FROM SystemPendingEdit
-                    JOIN SystemRecordReference ON SystemPendingEdit.SystemRecordReferenceGUID = SystemRecordReference.GUID
-                    WHERE SystemPendingEdit.UserGUID = @0 AND SystemPendingEdit.RootGUID = @1", userPrivs.UserGUID, rootGuid), false);
-                if (edits.Count == 0)
-                {
-                    continue;
-                }
-
-                string missingPermissions = string.Empty;
-                foreach (string schemaKey in edits.Select(e => e.SchemaKey).Distinct())
-                {
-                    if (!UserHasPermissionToPerformAction(userPrivs, schemaKey, ".UPDATE"))
-                    {
-                        missingPermissions += " " + schemaKey + ".UPDATE" + ", ";
-                    }
-                }
-                if (!string.IsNullOrEmpty(missingPermissions))
-                {
-                    ThrowMissingPermissionMessage(missingPermissions);
-                }
-                PendingEditRow withError = edits.FirstOrDefault(e => !string.IsNullOrEmpty(e.CellError));
-                if (withError != null)
-                {
-                    throw new UniqueException(withError.FieldName + ": " + withError.CellError);
-                }
-
-                var queries = new List<Sql>();
-                foreach (IGrouping<Guid, PendingEditRow> record in edits.GroupBy(e => e.SystemRecordReferenceGUID))
-                {
-                    Guid dataChangeGuid = Guid.NewGuid();
-                    queries.Add(DataChangeQuery(dataChangeGuid, record.Key, ChangeType.Update, userPrivs));
-                    foreach (PendingEditRow edit in record)
-                    {
-                        PendingChangeValues values = JsonConvert.DeserializeObject<PendingChangeValues>(edit.JSONData);
-                        string newStored = string.IsNullOrEmpty(values.NewKey) ? values.NewValue : values.NewKey;
-                        queries.Add(Sql.Builder.Append("UPDATE " + QuoteIdentifier(edit.SchemaKey) + " SET " + QuoteIdentifier(edit.FieldName) + " = @0 WHERE " + QuoteIdentifier(KeyField(edit.SchemaKey)) + " = @1",
-                            newStored, record.Key));
-                        queries.Add(DataChangeDetailQuery(dataChangeGuid, edit.FieldName, values.NewValue, values.NewKey, values.OldValue, values.OldKey));
-                    }
-                }
-                queries.Add(Sql.Builder.Append("DELETE FROM SystemPendingEdit WHERE UserGUID = @0 AND RootGUID = @1", userPrivs.UserGUID, rootGuid));
-                DatabaseCalls.ExecuteQueries(queries);
+                new Unique.Meta.RecordSystem.SaveRecord(request, userPrivs).SaveRecordChanges();
             }
         }
 
@@ -297,16 +253,6 @@ namespace Unique.Meta.SystemLibrary
             return keyFields != null && keyFields.TryGetValue(table, out keyField) ? keyField : "GUID";
         }
 
-        /// <summary>
-        /// The key field of the table as its schema lists it first (as the record system's saves
-        /// take it); GUID when the schema is not in the metadata cache.
-        /// </summary>
-        private static string KeyField(string schemaKey)
-        {
-            RootDefinition schema = MetadataCache.Instance.FetchSchemaFromCache(schemaKey);
-            return schema != null && schema.FieldList.Count > 0 ? schema.FieldList[0].Name : "GUID";
-        }
-
         private static string StoredValue(PendingNew field)
         {
             return string.IsNullOrEmpty(field.RawValue) ? field.Value : field.RawValue;
@@ -341,16 +287,5 @@ namespace Unique.Meta.SystemLibrary
             return "[" + (name ?? string.Empty).Replace("]", "]]") + "]";
         }
 
-        /// <summary>
-        /// One staged edit as SaveRecord reads it.
-        /// </summary>
-        public class PendingEditRow
-        {
-            public Guid SystemRecordReferenceGUID { get; set; }
-            public string SchemaKey { get; set; }
-            public string FieldName { get; set; }
-            public string JSONData { get; set; }
-            public string CellError { get; set; }
-        }
     }
 }
