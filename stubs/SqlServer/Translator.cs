@@ -830,6 +830,12 @@ namespace SqlServerStandIn
             }
         }
 
+        /// <summary>MERGE: PostgreSQL takes the target only after INTO, which T-SQL leaves out at will.</summary>
+        public override void Visit(MergeSpecification node)
+        {
+            if (Is(node.FirstTokenIndex, "MERGE") && !Is(Next(node.FirstTokenIndex), "INTO")) Replace(node.FirstTokenIndex, node.FirstTokenIndex, () => "MERGE INTO");
+        }
+
         /// <summary>A common table expression that names itself is read by PostgreSQL only after WITH RECURSIVE.</summary>
         public override void Visit(WithCtesAndXmlNamespaces node)
         {

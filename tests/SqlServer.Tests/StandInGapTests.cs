@@ -6,7 +6,7 @@ using Xunit;
 namespace SqlServer.Tests
 {
     /// <summary>What SQL Server takes and the stand-in once refused: ntext parameters, a uniqueidentifier compared with a
-    /// string, NULLs across UNION ALL, the declared types of columns in the catalog.</summary>
+    /// string, NULLs across UNION ALL, the declared types of columns in the catalog, MERGE without INTO.</summary>
     public class StandInGapTests : IClassFixture<DatabaseFixture>
     {
         readonly DatabaseFixture _db;
@@ -43,6 +43,17 @@ namespace SqlServer.Tests
             _db.Execute("INSERT INTO CallCost VALUES (2.5)");
             _db.Execute("CREATE VIEW CombinedCost AS SELECT NULL AS Cost UNION ALL SELECT NULL UNION ALL SELECT Cost FROM CallCost");
             Assert.Equal(2.5m, Scalar("SELECT SUM(Cost) FROM CombinedCost"));
+        }
+
+        [Fact]
+        public void MergeWithoutIntoUpdatesAndInserts()
+        {
+            _db.Execute("CREATE TABLE Lookup (Id int NOT NULL PRIMARY KEY, Name nvarchar(20) NULL)");
+            _db.Execute("INSERT INTO Lookup VALUES (1, 'old')");
+            Assert.Equal(2, _db.Execute("MERGE Lookup AS t USING (SELECT 1 AS Id, 'new' AS Name UNION ALL SELECT 2, 'added') AS src ON t.Id = src.Id " +
+                "WHEN MATCHED THEN UPDATE SET t.Name = src.Name WHEN NOT MATCHED THEN INSERT (Id, Name) VALUES (src.Id, src.Name);"));
+            Assert.Equal("new", Scalar("SELECT Name FROM Lookup WHERE Id = 1"));
+            Assert.Equal("added", Scalar("SELECT Name FROM Lookup WHERE Id = 2"));
         }
 
         [Fact]
