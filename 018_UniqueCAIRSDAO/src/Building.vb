@@ -225,7 +225,7 @@ Public Class Building
 
         ' True when any cross connect row has this building as its assigned building.
         Return RecordInUse(dbHelper, buildingGuid, crrTable.TableName, _
-                   Schema.CrossConnect.Fields.AssBuildingGuid.ToString)
+                   Schema.CrossConnect.Fields.BuildingGUID.ToString)
 
 
     End Function

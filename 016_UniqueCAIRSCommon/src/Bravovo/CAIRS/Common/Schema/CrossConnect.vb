@@ -399,7 +399,6 @@ Namespace Global.Unique.CAIRS.Common.Schema
             CrossConnectIdentifier
             CrossConnectGUID
             FromCkt
-            AssBuildingGuid
             SetMainGUID
             SetDevice
             SetBldgGUIDS
