@@ -151,6 +151,8 @@ Public Class ConfiguredSetButton
                 Next
             Next
         Next
+        'use default, as the device displays do
+        If _buttonDisplayTable Is Nothing Then func(displaySet, btnProperties.DisplayKeyName(Nothing, Nothing, Nothing))
         _buttonDisplayTable.TableName = "DisplayButtonProperties"
 
         ' DataSet.Tables.Add throws on a duplicate name, so any earlier copy is removed first. A
