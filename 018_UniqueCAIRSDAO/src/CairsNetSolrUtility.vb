@@ -383,8 +383,8 @@ Public Class CairsNetSolrUtility
     Dim solrRecList As List(Of Utilities.GlobalSearch.SolrRecord)
     If Framework.Storage.ObjectStorage.TryGetValue(Framework.Storage.ObjectStorage.Keys.IndexMenuActionView, solrRecList) Then
       solrRecColn.Records.AddRange(solrRecList)
-      UpdateRecords(solrRecColn, throwErrors, True, True)
     End If
+    UpdateRecords(solrRecColn, throwErrors, True, True)
   End Sub
 
   Private Shared Sub PerformInternalRebuildEntity(throwErrors As Boolean, entities As IEnumerable(Of Utilities.Solr.SolrConstants.Entity))

@@ -146,7 +146,7 @@ Public Class GlobalSearch
     ''' <param name="p_modelState"></param>
     Protected Overrides Sub DoUpdate(ByVal p_modelState As ModelState)
         Dim SolrRecords = DirectCast(p_modelState.HashTable("SolrRecords"), List(Of SolrRecord))
-        ObjectStorage.Set(ObjectStorage.Keys.SolrRecordsNeedingDeltaImport, SolrRecords)
+        ObjectStorage.Set(ObjectStorage.Keys.IndexMenuActionView, SolrRecords)
     End Sub
     Private Sub DoTestQuery(ByVal p_modelState As ModelState)
         Dim TestQuery = p_modelState.GetValueFromHash(Of String)("GlobalSearch.TestQuery")

@@ -263,7 +263,7 @@ Namespace GlobalSearch
                             AND Is_Deleted_Record = 0
                             AND (
                                 RecordGUID=GUID OR                                
-                                RecordGUID=BillableCostTypeGUID OR
+                                RecordGUID=EquipmentServiceTypeGUID OR
                                 RecordGUID=VendorGUID OR
                                 RecordGUID=ServiceProviderGUID OR
                                 RecordGUID=ManufacturerGUID OR
