@@ -62,7 +62,7 @@ namespace SolrStandIn
                     case "/update/json":
                         string text;
                         using (var r = new StreamReader(ctx.Request.InputStream, Encoding.UTF8)) text = r.ReadToEnd();
-                        Update.Apply(s_core, text, ctx.Request.ContentType, p);
+                        Update.Apply(s_core, text, p);
                         body = new XElement("response"); break;
                     case "/dataimport": body = s_import.Run(p); break;
                     case "/admin/ping": body = new XElement("response", Str("status", "OK")); break;

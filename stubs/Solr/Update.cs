@@ -12,7 +12,7 @@ namespace SolrStandIn
 {
     static class Update
     {
-        public static void Apply(Core core, string body, string contentType, Params p)
+        public static void Apply(Core core, string body, Params p)
         {
             bool commit = false;
             if (body.TrimStart().StartsWith("<")) commit = ApplyXml(core, XElement.Parse(body));

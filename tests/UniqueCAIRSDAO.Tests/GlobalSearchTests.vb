@@ -15,6 +15,9 @@ Public Class GlobalSearchTests
 
     Public Sub New(db As DaoTestDatabase)
         m_db = db
+        ' Mono's HttpUtility (the search's URL encoding) asks the web configuration for its encoder, and that configuration then
+        ' stands for the test domain's App.config for the classes after this one: the default encoder is set first.
+        System.Web.Util.HttpEncoder.Current = System.Web.Util.HttpEncoder.Default
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables(ImportTablesAndViews().Concat({"ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings",
                         "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings", "ObjectStorage"}).ToArray)
