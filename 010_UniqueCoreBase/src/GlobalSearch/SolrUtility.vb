@@ -320,19 +320,17 @@ Namespace GlobalSearch
 		''' <summary>
 		''' Starts the solr service
 		''' </summary>
-		''' <remarks>Not in .net</remarks>
 		Public Shared Sub StartService(Optional ByVal p_isThrowException As Boolean = False)
-			'Not in .net
+			InvokeSolrShell(False, p_isThrowException)
 		End Sub
 
 		''' <summary>
 		''' Stops the solr service
 		''' </summary>
-		''' <remarks>Not in .net</remarks>
 
 		Public Shared Sub StopService(Optional ByVal p_isThrowException As Boolean = False)
 
-			'Not in .net
+			InvokeSolrShell(True, p_isThrowException)
 
 		End Sub
 
@@ -343,7 +341,7 @@ Namespace GlobalSearch
 		Public Shared Sub RestartService(Optional ByVal p_isThrowException As Boolean = False)
 			StopService(False)
 			Threading.Thread.Sleep(SOLR_DELAY_AFTER_STOP)
-			StartService(False)
+			StartService(p_isThrowException)
 		End Sub
 
 		''' <summary>
@@ -361,7 +359,6 @@ Namespace GlobalSearch
 		''' </summary>
 		''' <param name="p_isStop"></param>
 		''' <param name="p_isThrowException"></param>
-		''' <remarks>Not in .net</remarks>
 		Private Shared Sub InvokeSolrShell(ByVal p_isStop As Boolean, ByVal p_isThrowException As Boolean)
 			Try
 				Dim p As New System.Diagnostics.Process
