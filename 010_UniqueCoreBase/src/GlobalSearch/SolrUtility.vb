@@ -320,17 +320,19 @@ Namespace GlobalSearch
 		''' <summary>
 		''' Starts the solr service
 		''' </summary>
+		''' <remarks>Not in .net</remarks>
 		Public Shared Sub StartService(Optional ByVal p_isThrowException As Boolean = False)
-			InvokeSolrShell(False, p_isThrowException)
+			'Not in .net
 		End Sub
 
 		''' <summary>
 		''' Stops the solr service
 		''' </summary>
+		''' <remarks>Not in .net</remarks>
 
 		Public Shared Sub StopService(Optional ByVal p_isThrowException As Boolean = False)
 
-			InvokeSolrShell(True, p_isThrowException)
+			'Not in .net
 
 		End Sub
 
@@ -341,7 +343,7 @@ Namespace GlobalSearch
 		Public Shared Sub RestartService(Optional ByVal p_isThrowException As Boolean = False)
 			StopService(False)
 			Threading.Thread.Sleep(SOLR_DELAY_AFTER_STOP)
-			StartService(p_isThrowException)
+			StartService(False)
 		End Sub
 
 		''' <summary>
@@ -359,6 +361,7 @@ Namespace GlobalSearch
 		''' </summary>
 		''' <param name="p_isStop"></param>
 		''' <param name="p_isThrowException"></param>
+		''' <remarks>Not in .net</remarks>
 		Private Shared Sub InvokeSolrShell(ByVal p_isStop As Boolean, ByVal p_isThrowException As Boolean)
 			Try
 				Dim p As New System.Diagnostics.Process
