@@ -194,7 +194,7 @@ Public Class CairsNetSolrUtility
     Dim strUrl As String = String.Format(
       "{0}/select?q={1}&wt={2}&start={3}&facet.field={{!ex=ctgry}}{4}&{5}&hl.tag.pre={6}&hl.tag.post={7}{8}",
       SolrURL,
-      GetEncodedString(query),
+      query,
       GetEncodedString(resultFormat),
       resultStartIndex,
       Utilities.Solr.SolrConstants.Fn(Utilities.Solr.SolrConstants.Fields.SolrCategory),

@@ -17,9 +17,7 @@ namespace SolrStandIn
         {
             string q = p.Get("q");
             if (string.IsNullOrWhiteSpace(q)) throw new SolrException(400, "no query (q) given");
-            // The program URL-encodes the query twice (SolrUtility.NormalizeQuery, then GetEncodedString): the second
-            // decoding gives the query it built ("Bldg AND 100~").
-            var query = QueryParser.Parse(Params.Decode(q));
+            var query = QueryParser.Parse(q);
             var filters = p.All("fq").Where(f => f.Trim().Length > 0).Select(f =>
             {
                 Dictionary<string, string> local;
