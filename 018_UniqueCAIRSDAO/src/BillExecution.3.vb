@@ -341,8 +341,8 @@ Partial Friend Class BillExecution
         dr(schBH.Fn(BilledHistory.Fields.GUID, False)) = Guid.NewGuid
         dr(schBH.Fn(BilledHistory.Fields.Bill_From_Date, False)) = dateBillFrom
         dr(schBH.Fn(BilledHistory.Fields.Bill_To_Date, False)) = dateBillTo
-        ' The completion date is set 15 days after the period end.
-        dr(schBH.Fn(BilledHistory.Fields.Completion_Time, False)) = DateAdd(DateInterval.Day, 15, dateBillTo)
+        ' The payment is due 15 days after the period end (the insert wants a due date after the bill to date).
+        dr(schBH.Fn(BilledHistory.Fields.Due_Date, False)) = DateAdd(DateInterval.Day, 15, dateBillTo)
         ' The fiscal year rolls over in month 10: a period ending in month 10, 11 or 12 of
         ' year N gets fiscal year N+1, and months 1 to 9 stay in year N.
         Dim fiscalYear As Integer = dateBillTo.Year
@@ -351,6 +351,7 @@ Partial Friend Class BillExecution
         ' Stored as a four-digit string, so year 987 is written as "0987".
         dr(schBH.Fn(BilledHistory.Fields.Fiscal_Year, False)) = Format(fiscalYear, "0000")
         dr(schBH.Fn(BilledHistory.Fields.UniqueCreatedDate, False)) = Now
+        dr(schBH.Fn(BilledHistory.Fields.Billed_Date, False)) = Now
 
         ' The new bill belongs to the account whose GUID the caller passed in.
         dr(schBH.Fn(BilledHistory.Fields.BillingAccountGUID, False)) = p_modelState.HashTable("GUID")

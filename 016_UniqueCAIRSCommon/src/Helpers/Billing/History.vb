@@ -33,8 +33,8 @@ Namespace Helpers.Billing
 		End Sub
 
 		Protected Overrides Sub AfterTableInitialized()
-			' With no table, every position keeps its initial -1 and no property below can be
-			' used.
+			' The base constructor calls this, and VB runs field initializers after it, so the positions
+			' have none. With no table, no position is set and no property below can be used.
 			If m_dtData Is Nothing Then Exit Sub
 
 			'Cache the column positions.
@@ -69,7 +69,7 @@ Namespace Helpers.Billing
 #Region "Strongly Typed Properties for Current Row"
 
 		'Shadow Properties...One for each column
-		Private m_posGUID As Int32 = -1
+		Private m_posGUID As Int32
 		''' <summary>GUID</summary>
 		Public Property Guid() As Guid
 			Get
@@ -80,7 +80,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posBillingAccountGUID As Int32 = -1
+		Private m_posBillingAccountGUID As Int32
 		''' <summary>Billing Account GUID</summary>
 		Public Property BillingAccountGUID() As Guid
 			Get
@@ -91,7 +91,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posBillFromDate As Int32 = -1
+		Private m_posBillFromDate As Int32
 		Public Property BillFromDate() As DateTime
 			Get
 				' The read drops the time of day, but the setter stores the value unchanged. A
@@ -103,7 +103,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posBillToDate As Int32 = -1
+		Private m_posBillToDate As Int32
 		Public Property BillToDate() As DateTime
 			Get
 				Return CDate(m_drCurrent.Item(m_posBillToDate)).Date   'If your db doesn't allow for dbnulls, just let it throw and get added when encountered
@@ -113,7 +113,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posTotalPayment As Int32 = -1
+		Private m_posTotalPayment As Int32
 		''' <summary>PAYMENT</summary>
 		Public Property TotalPayment() As Decimal?
 			Get
@@ -137,7 +137,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posNonMissionFundedOneTimeCharge As Int32 = -1
+		Private m_posNonMissionFundedOneTimeCharge As Int32
 		''' <summary>Non_Mission_Funded_OneTime_Charge</summary>
 		Public Property NonMissionFundedOneTimeCharge() As Decimal?
 			Get
@@ -156,7 +156,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posNonMissionFundedRecurringCharge As Int32 = -1
+		Private m_posNonMissionFundedRecurringCharge As Int32
 		''' <summary>Non_Mission_Funded_Recurring_Charge</summary>
 		Public Property NonMissionFundedRecurringCharge() As Decimal?
 			Get
@@ -175,7 +175,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posNonMissionFundedCallCharge As Int32 = -1
+		Private m_posNonMissionFundedCallCharge As Int32
 		''' <summary>Non_Mission_Funded_Call_Charge</summary>
 		Public Property NonMissionFundedCallCharge() As Decimal?
 			Get
@@ -194,7 +194,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posTotalAdjustmentCharge As Int32 = -1
+		Private m_posTotalAdjustmentCharge As Int32
 		''' <summary>Adjustment Charge</summary>
 		Public Property TotalAdjustmentCharge() As Decimal?
 			Get
@@ -215,7 +215,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posBilledDate As Int32 = -1
+		Private m_posBilledDate As Int32
 		''' <summary>BILLED_DATE</summary>
 		Public Property BilledDate() As DateTime
 			Get
@@ -226,7 +226,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posFiscalYear As Int32 = -1
+		Private m_posFiscalYear As Int32
 		''' <summary>FISCAL_YEAR</summary>
 		Public Property FiscalYear() As String
 			Get
@@ -238,7 +238,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posCompletionTime As Int32 = -1
+		Private m_posCompletionTime As Int32
 		''' <summary>Completion Time</summary>
 		Public Property CompletionTime() As DateTime?
 			Get
@@ -259,7 +259,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posDueDate As Int32 = -1
+		Private m_posDueDate As Int32
 		''' <summary>Due Date</summary>
 		Public Property DueDate() As DateTime
 			Get
@@ -271,7 +271,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posDateMailed As Int32 = -1
+		Private m_posDateMailed As Int32
 		''' <summary>Date Mailed</summary>
 		Public Property DateMailed() As DateTime?
 			Get
@@ -292,7 +292,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posDateEMailed As Int32 = -1
+		Private m_posDateEMailed As Int32
 		''' <summary>Date Emailed</summary>
 		Public Property DateEMailed() As DateTime?
 			Get
@@ -311,7 +311,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posDateCopied As Int32 = -1
+		Private m_posDateCopied As Int32
 		''' <summary>Date Copied</summary>
 		Public Property DateCopied() As DateTime?
 			Get
@@ -330,7 +330,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posLastDeliveryAttemptDate As Int32 = -1
+		Private m_posLastDeliveryAttemptDate As Int32
 		''' <summary>Copy Last Delivery Attempt</summary>
 		Public Property LastDeliveryAttemptDate() As DateTime?
 			Get
@@ -349,7 +349,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posBillingCyclePlanGUID As Int32 = -1
+		Private m_posBillingCyclePlanGUID As Int32
 		''' <summary>Billing Cycle Plan GUID</summary>
 		Public Property BillingCyclePlanGUID() As Guid
 			Get
@@ -370,7 +370,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posPreviousBalance As Int32 = -1
+		Private m_posPreviousBalance As Int32
 		''' <summary>Previous Balance</summary>
 		Public Property PreviousBalance() As Decimal?
 			Get
@@ -390,7 +390,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posMissionFundedOneTimeCharge As Int32 = -1
+		Private m_posMissionFundedOneTimeCharge As Int32
 		''' <summary>Mission_Funded_OneTime_Charge</summary>
 		Public Property MissionFundedOneTimeCharge() As Decimal?
 			Get
@@ -409,7 +409,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posMissionFundedRecurringCharge As Int32 = -1
+		Private m_posMissionFundedRecurringCharge As Int32
 		''' <summary>Mission_Funded_Recurring_Charge</summary>
 		Public Property MissionFundedRecurringCharge() As Decimal?
 			Get
@@ -428,7 +428,7 @@ Namespace Helpers.Billing
 			End Set
 		End Property
 
-		Private m_posMissionFundedCallCharge As Int32 = -1
+		Private m_posMissionFundedCallCharge As Int32
 		''' <summary>Mission_Funded_Call_Charge</summary>
 		Public Property MissionFundedCallCharge() As Decimal?
 			Get
