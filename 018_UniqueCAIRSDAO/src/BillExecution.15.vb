@@ -144,7 +144,7 @@ Partial Friend Class BillExecution
         ''' </summary>
         Private Function StatementBalanceField() As DBField
             Dim schAcctBalance As New Schema.View.AccountOverdueBalance
-            Dim accountbalance = schAcctBalance.AdditionalViewFieldItem(AccountOverdueBalance.AdditionalFields.Account_Balance)
+            Dim accountbalance = schAcctBalance.AdditionalViewFieldItem(AccountOverdueBalance.AdditionalFields.Statement_Balance)
             accountbalance.TableName = schAcctBalance.ViewName
             accountbalance.IsRequired = False
             Return accountbalance
