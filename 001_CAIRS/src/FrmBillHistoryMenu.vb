@@ -3,7 +3,8 @@ Option Explicit On
 Imports Unique.CAIRS
 
 ''' <summary>
-''' Menu list of Billing History: the records of Common.Actions.BillExecution (its list, open, new, insert, delete actions), opened in the generic record window.
+''' Menu list of Billing History: the records of Common.Actions.BillExecution (its list, open and delete actions), opened in the generic record window.
+''' It has no new record: a bill begins for one billing account (BillExecution.INSERT.BEGIN takes the account's GUID), from the account's screens.
 ''' </summary>
 Public Class FrmBillHistoryMenu
     Inherits CAIRSMenuTreeForm
@@ -20,8 +21,6 @@ Public Class FrmBillHistoryMenu
         With settings.ActionItems
             .List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.BillExecution.List)
             .SelectRecord = New MenuListHelper.MenuActions.ActionItem(Common.Actions.BillExecution.[Select], MenuListHelper.EnableForRecordState.SelectedRow)
-            .InsertBegin = New MenuListHelper.MenuActions.ActionItem(Common.Actions.BillExecution.InsertBegin)
-            .Insert = New MenuListHelper.MenuActions.ActionItem(Common.Actions.BillExecution.Insert)
             .Delete = New MenuListHelper.MenuActions.ActionItem(Common.Actions.BillExecution.Delete, MenuListHelper.EnableForRecordState.SelectedRow)
         End With
         Return settings
