@@ -775,7 +775,7 @@ Partial Public Class DAOBase
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Install_Date) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Delete_Date) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate) & ")")
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date) & ")")
             builder.AddRawSQLText(" VALUES (")
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID), newGuidAssignment, DbType.Guid)
             builder.AddCommaToSQLText()
@@ -793,7 +793,7 @@ Partial Public Class DAOBase
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Delete_Date), DateTime.Now, DbType.Date)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate)), DbType.DateTime)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date)), DbType.DateTime)
             builder.AddRawSQLText(")")
             Dim cmdInsert2 As System.Data.Common.DbCommand = builder.BuildDbCommand(True)
             If helperDao.DB.ExecuteNonQuery(cmdInsert2) = 0 Then
@@ -811,7 +811,7 @@ Partial Public Class DAOBase
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate))
+            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date))
             builder.AddRawSQLText(") VALUES (")
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.GUID), newGuidAssignment, DbType.Guid)
             builder.AddCommaToSQLText()
@@ -821,7 +821,7 @@ Partial Public Class DAOBase
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type), billedAssignmentType, DbType.Byte)
             builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate), DateTime.Now, DbType.Date)
+            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date), DateTime.Now, DbType.Date)
             builder.AddRawSQLText(")")
             Dim cmdInsert2 As System.Data.Common.DbCommand = builder.BuildDbCommand(True)
             If helperDao.DB.ExecuteNonQuery(cmdInsert2) = 0 Then
@@ -1013,7 +1013,7 @@ Partial Public Class DAOBase
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Type)) = schAssoc.AssignmentType
         Dim nowTime As DateTime? = DateTime.Now
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Install_Date)) = nowTime
-        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.BillingLastUpdate)) = nowTime
+        dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date)) = nowTime
         dt.Rows.Add(dr)
 
         daoHelper.UpdateDataTable(dt, cmdSelBillAssn)

@@ -289,7 +289,6 @@ Partial Public Class BilledAssignment
         SiteGUID
         BillingEndDate
         ItemGUID
-        BillingLastUpdate
         BilledAssignmentParentGUID
         BasType
         DeleteDate
