@@ -817,14 +817,11 @@ Public Class WorkFlowMain
         dah.AddRawSQLText("SELECT " & myWorkFlowComps.ViewName & ".* ")
         dah.AddRawSQLText(" FROM " & myWorkFlowComps.ViewName)
         dah.AddRawSQLText(" WHERE " & myWorkFlowComps.ViewName & "." & myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.WorkFlowGUID))
-        dah.AddRawSQLText(" = '" & p_workflowGUID.ToString & "' AND ")
-        ' Disabled entries are left out. Rows are ordered by time frame, then position in the time
-        ' frame, then position in the group.
-        dah.AddRawSQLText(myWorkFlowComps.ViewName & "." & myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.Disabled))
-        dah.AddRawSQLText(" = 0 ")
-        dah.AddRawSQLText(" ORDER BY " & myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.TimeFrame) & ",")
-        dah.AddRawSQLText(myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.PositionInTimeFrame) & ", ")
-        dah.AddRawSQLText(myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.PositionInGroup))
+        dah.AddRawSQLText(" = '" & p_workflowGUID.ToString & "'")
+        ' Rows are ordered by time frame, then position in the group (the view has no disabled flag
+        ' and no position in the time frame).
+        dah.AddRawSQLText(" ORDER BY " & myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.Time_Frame) & ",")
+        dah.AddRawSQLText(myWorkFlowComps.Fn(Common.Schema.View.NewWorkFlowComponents.Fields.Position))
         myAdapter.SelectCommand = dah.BuildDbCommand(True)
         myAdapter.SelectCommand.Connection = dbConn
 
@@ -849,12 +846,9 @@ Public Class WorkFlowMain
         dah.AddRawSQLText("SELECT " & myWorkFlowFields.ViewName & ".* ")
         dah.AddRawSQLText(" FROM " & myWorkFlowFields.ViewName)
         dah.AddRawSQLText(" WHERE " & myWorkFlowFields.ViewName & "." & myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.WorkFlowGUID))
-        dah.AddRawSQLText(" = '" & p_workFlowGUID.ToString & "' AND ")
-        dah.AddRawSQLText(myWorkFlowFields.ViewName & "." & myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.Disabled))
-        dah.AddRawSQLText(" = 0 ")
-        dah.AddRawSQLText(" ORDER BY " & myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.TimeFrame) & ",")
-        dah.AddRawSQLText(myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.PositionInTimeFrame) & ", ")
-        dah.AddRawSQLText(myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.PositionInGroup))
+        dah.AddRawSQLText(" = '" & p_workFlowGUID.ToString & "'")
+        dah.AddRawSQLText(" ORDER BY " & myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.Time_Frame) & ",")
+        dah.AddRawSQLText(myWorkFlowFields.Fn(Common.Schema.View.NewWorkFlowFieldView.Fields.Position))
         myAdapter.SelectCommand = dah.BuildDbCommand(True)
         myAdapter.SelectCommand.Connection = dbConn
 

@@ -109,17 +109,17 @@ Partial Public Class WorkOrderMain
         adapter.Fill(ds)
 
         Dim cs As Schema.WorkOrderMain.CurrentStatus
-        Dim workCenter As Integer = 0
+        Dim workCenter As Guid = Guid.Empty
         ' The first workflow row sets the reference work center. An empty table throws here
         ' before anything is written.
-        workCenter = CInt(dsWorkCenters.Tables(0).Rows(0)(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID.ToString()))
+        workCenter = DirectCast(dsWorkCenters.Tables(0).Rows(0)(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID.ToString()), Guid)
 
         ' Rows already stored for the work order are not compared here, so each call adds one
         ' row per workflow center.
         For Each drWorkCenter As DataRow In dsWorkCenters.Tables(0).Rows
             ' Every row with the reference center's value becomes Active and all other rows
             ' become ReadOnly, so a repeated reference center gives more than one Active row.
-            If CInt(drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID))) = workCenter Then
+            If DirectCast(drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID)), Guid) = workCenter Then
                 cs = Schema.WorkOrderMain.CurrentStatus.Open
             Else
                 cs = Schema.WorkOrderMain.CurrentStatus.ReadOnly
@@ -175,7 +175,7 @@ Partial Public Class WorkOrderMain
         adapter.SelectCommand.Connection = dbConn
         adapter.Fill(ds)
 
-        ' Workflow rows must expose Attribute and Required. Attribute becomes the field name.
+        ' Workflow rows expose Field_Name and IsOptional (the inverse of Required). Field_Name becomes the field name.
         For Each drField As DataRow In dsWorkFlows.Tables(0).Rows
             Dim strFieldGroup As String
             Dim strFieldName As String
@@ -184,8 +184,8 @@ Partial Public Class WorkOrderMain
             ' Custom fields and components share the table but differ by group, so one name
             ' under both groups gives two rows.
             strFieldGroup = "Custom Fields"
-            strFieldName = drField(schWorkFieldView.Fn(NewWorkFlowFieldView.Fields.Attribute)).ToString()
-            blnRequired = CBool(drField(schWorkFieldView.Fn(NewWorkFlowFieldView.Fields.Required)))
+            strFieldName = drField(schWorkFieldView.Fn(NewWorkFlowFieldView.Fields.Field_Name)).ToString()
+            blnRequired = Not CBool(drField(schWorkFieldView.Fn(NewWorkFlowFieldView.Fields.IsOptional)))
             blnHasResolution = False
             ' This is a DataTable.Select filter, not SQL. Doubling quotes keeps a literal
             ' intact, so Tech's Note becomes 'Tech''s Note'.
@@ -206,16 +206,16 @@ Partial Public Class WorkOrderMain
             End If
         Next
 
-        ' Component rows must expose the NewWorkFlowComponents ComponentName and Required
-        ' columns. A DBNull Required makes CBool throw.
+        ' Component rows expose the NewWorkFlowComponents Field_Name (the component's name) and
+        ' IsOptional (the inverse of Required) columns.
         For Each drComp As DataRow In dsWorkComps.Tables(0).Rows
             Dim strFieldGroup As String
             Dim strFieldName As String
             Dim blnRequired As Boolean
             Dim blnHasResolution As Boolean
             strFieldGroup = "Component"
-            strFieldName = drComp(schWorkCompView.Fn(NewWorkFlowComponents.Fields.ComponentName)).ToString()
-            blnRequired = CBool(drComp(schWorkCompView.Fn(NewWorkFlowComponents.Fields.Required)))
+            strFieldName = drComp(schWorkCompView.Fn(NewWorkFlowComponents.Fields.Field_Name)).ToString()
+            blnRequired = Not CBool(drComp(schWorkCompView.Fn(NewWorkFlowComponents.Fields.IsOptional)))
             ' Components always carry resolution info and custom fields never do, whatever the
             ' workflow says.
             blnHasResolution = True

@@ -238,12 +238,6 @@ Namespace Schema
                 Time_Frame
                 Field_Name
                 Position
-                Attribute
-                Required
-                Disabled
-                TimeFrame
-                PositionInTimeFrame
-                PositionInGroup
             End Enum
         End Class
 
@@ -394,12 +388,6 @@ Namespace Schema
                 WorkCenterGUID
                 Time_Frame
                 Position
-                ComponentName
-                Required
-                Disabled
-                TimeFrame
-                PositionInTimeFrame
-                PositionInGroup
             End Enum
         End Class
 

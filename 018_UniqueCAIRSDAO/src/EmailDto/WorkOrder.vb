@@ -27,7 +27,7 @@ Public Class WorkOrder
     ''' </summary>
     Sub New(workOrderNumber As String)
         If Not String.IsNullOrEmpty(workOrderNumber) Then
-            Dim argsOrderByNumber As New DAODataCommand.ArgsBaseQueryInfo
+            Dim argsOrderByNumber As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
             Dim schemaW As New Schema.WorkOrderMain
             argsOrderByNumber.SearchGroup.AddItemToSearch(New Search.Item(schemaW.Fn(Schema.WorkOrderMain.Fields.Order_Number), "=", workOrderNumber, DbType.String))
             Using command As New DAODataCommand.StandardLoadByCriteria(Of DTO.Table.WorkOrderMain.DTOBasic)(argsOrderByNumber)
@@ -135,7 +135,7 @@ Public Class WorkOrder
     End Property
 
     Public Function GetWorkOrderActivityNote(type As String) As String
-        Dim QueryArgs As New DAODataCommand.ArgsBaseQueryInfo()
+        Dim QueryArgs As DAODataCommand.ArgsBaseQueryInfo = DAODataCommand.ArgsBaseQueryInfo.NewWithLists()
         ' Sorted newest first, so the row taken is the latest match.
         QueryArgs.OrderByDefaultList.Add(New DAODataCommand.SortItem(Schema.WorkOrderActivity.Fields.Activity_Date.ToString(), DAODataCommand.SortItem.SortDirection.Descending))
         QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", _workOrderGuid, DbType.Guid))
