@@ -512,6 +512,8 @@ Namespace Display
 				' SortOrder is added but kept hidden, so it remains in the display table without
 				' being shown.
 				Fill_PackageOrderSelection_List_AddField(Schema.View.PackageOrderSelectionList.Fields.SortOrder, Schema.BaseDisplayCustomization.Visibility.FalseValue, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, displaySchema, displayKey, schPackageOrderSelection)
+				' Package_Action, the list's second sort key, is added hidden too: DISTINCT rows can only be ordered by their own columns.
+				Fill_PackageOrderSelection_List_AddField(Schema.View.PackageOrderSelectionList.Fields.Package_Action, Schema.BaseDisplayCustomization.Visibility.FalseValue, Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, displaySchema, displayKey, schPackageOrderSelection)
 
 				displaySchema.DisplayTable.TableName = schPackageOrderSelection.ViewName
 			End Sub
