@@ -265,12 +265,12 @@ Public Class WorkProjectPackageFields
    
         Dim configModelState As New utils.ModelState(p_modelState.ActionKey)
         configModelState.HashTable("GUID") = p_modelState.HashTable("GUID")
-        ' Configuration rows are filtered by ConfigurationGUID equal to the passed "GUID". Their
-        ' order (TableOrder, Caption, FieldName) becomes the order of the grid columns.
-        MyBase.DoList(configModelState, "ConfigurationPackageFields.List", UNI.Schema.ConfigurationPackageFields.Fields.ConfigurationGUID.ToString _
-            , "ORDER BY " & UNI.Schema.ConfigurationPackageFields.Fields.TableOrder.ToString _
-            & "," & UNI.Schema.ConfigurationPackageFields.Fields.Caption.ToString _
-            & "," & UNI.Schema.ConfigurationPackageFields.Fields.FieldName.ToString)
+        ' Configuration rows are filtered by PackageGUID equal to the passed "GUID". Their
+        ' order (Sort_Position, Custom_Field_Name, Field_Name) becomes the order of the grid columns.
+        MyBase.DoList(configModelState, "ConfigurationPackageFields.List", UNI.Schema.ConfigurationPackageFields.Fields.PackageGUID.ToString _
+            , "ORDER BY " & UNI.Schema.ConfigurationPackageFields.Fields.Sort_Position.ToString _
+            & "," & UNI.Schema.ConfigurationPackageFields.Fields.Custom_Field_Name.ToString _
+            & "," & UNI.Schema.ConfigurationPackageFields.Fields.Field_Name.ToString)
 
         Dim dsCONFIG As DataSet = CType(configModelState.HashTable("DataSet"), DataSet)
         Dim dt As DataTable
@@ -283,10 +283,10 @@ Public Class WorkProjectPackageFields
         Dim schConfig As New UNI.Schema.ConfigurationPackageFields
         Dim helper As New DisplayBuilderHelper
 
-        Dim strDISPLAYKEY As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.DisplayKey, False)
-        Dim strFIELDNAME As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.FieldName, False)
-        Dim strCAPTION As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Caption, False)
-        Dim strAVAILABILITY As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Visibility, False)
+        Dim strDISPLAYKEY As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Display_Name, False)
+        Dim strFIELDNAME As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Field_Name, False)
+        Dim strCAPTION As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Custom_Field_Name, False)
+        Dim strAVAILABILITY As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Availability, False)
         Dim strWFGUIDFieldName As String = schConfig.Fn(UNI.Schema.ConfigurationPackageFields.Fields.WorkFlowCustomFieldGUID, False)
 
         Dim iOrdinalWorkflowGuid As Integer = dt.Columns(strWFGUIDFieldName).Ordinal
@@ -513,9 +513,9 @@ Public Class WorkProjectPackageFields
         sql.AddRawSQLText(" FROM ")
         sql.AddRawSQLText(schConfigFields.TableName)
         sql.AddRawSQLText(" WHERE ")
-        sql.AddSQLExpression(schConfigFields.Fn(UNI.Schema.ConfigurationPackageFields.Fields.DisplayKey, False), "=", String.Empty, DbType.String)
+        sql.AddSQLExpression(schConfigFields.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Display_Name, False), "=", String.Empty, DbType.String)
         sql.AddRawSQLText(" AND ")
-        sql.AddSQLExpression(schConfigFields.Fn(UNI.Schema.ConfigurationPackageFields.Fields.FieldName, False), "=", String.Empty, DbType.String)
+        sql.AddSQLExpression(schConfigFields.Fn(UNI.Schema.ConfigurationPackageFields.Fields.Field_Name, False), "=", String.Empty, DbType.String)
         ' Both values are placeholders. Parameter 0 (display key) and parameter 1 (field name) are
         ' overwritten per row, so the order of the two expressions must match those assignments.
         Dim cmd As DbCommand = sql.BuildDbCommand(True)

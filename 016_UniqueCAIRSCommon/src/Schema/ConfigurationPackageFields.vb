@@ -420,12 +420,6 @@ Namespace Schema
             Sequence
             CustomFieldLabel
             FieldType
-            ConfigurationGUID
-            TableOrder
-            Caption
-            FieldName
-            DisplayKey
-            Visibility
             Configuration_Package_Guid
         End Enum
 
