@@ -257,8 +257,11 @@ namespace SqlServerStandIn
                 if (proc == "#10" || proc.EndsWith("sp_executesql", StringComparison.OrdinalIgnoreCase))
                 {
                     foreach (var x in pars.Skip(2)) _vars[x.Name.ToLowerInvariant()] = Typed(x.Value, x.Type);
+                    // SET options set in the statement (SqlClient's SchemaOnly sends "SET FMTONLY ON;" inside it) end with it
+                    var (noCount, fmtOnly, keyInfo) = (_noCount, _fmtOnly, _keyInfo);
                     try { RunSteps(Translator.Translate(pars[0].Value as string ?? "")); }
                     catch (ReturnSignal) { }
+                    finally { (_noCount, _fmtOnly, _keyInfo) = (noCount, fmtOnly, keyInfo); }
                 }
                 else if (proc.StartsWith("#")) throw new TdsException(2812, $"Could not find stored procedure '{proc}'.");
                 else

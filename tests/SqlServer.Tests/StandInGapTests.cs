@@ -6,7 +6,8 @@ using Xunit;
 namespace SqlServer.Tests
 {
     /// <summary>What SQL Server takes and the stand-in once refused: ntext parameters, a uniqueidentifier compared with a
-    /// string, NULLs across UNION ALL, the declared types of columns in the catalog.</summary>
+    /// string, NULLs across UNION ALL, the declared types of columns in the catalog, SET options that end with the
+    /// sp_executesql statement that sets them.</summary>
     public class StandInGapTests : IClassFixture<DatabaseFixture>
     {
         readonly DatabaseFixture _db;
@@ -55,6 +56,28 @@ namespace SqlServer.Tests
             using (var r = new SqlCommand("SELECT COLUMN_NAME, DATA_TYPE, CHARACTER_MAXIMUM_LENGTH FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'Rate' ORDER BY ORDINAL_POSITION", c).ExecuteReader())
                 while (r.Read()) seen.Add(r.GetString(0) + " " + r.GetString(1) + (r.IsDBNull(2) ? "" : "(" + r.GetValue(2) + ")"));
             Assert.Equal(new[] { "Code nvarchar(80)", "Band tinyint", "Amount money", "Stamp varbinary(100)" }, seen);
+        }
+
+        [Fact]
+        public void ASchemaReadOfAParameterizedQueryEndsWithIt()
+        {
+            _db.Execute("CREATE TABLE OrderState (GUID uniqueidentifier NOT NULL PRIMARY KEY, Current_Status tinyint NOT NULL)");
+            var id = Guid.NewGuid();
+            _db.Execute("INSERT INTO OrderState VALUES ('" + id + "', 8)");
+            using (var c = _db.Open())
+            {
+                // SqlCommandBuilder reads the key columns so (SchemaOnly through sp_executesql), then updates on the same session.
+                var select = new SqlCommand("SELECT GUID, Current_Status FROM OrderState WHERE GUID = @g", c);
+                select.Parameters.AddWithValue("@g", id);
+                var adapter = new SqlDataAdapter(select);
+                var builder = new SqlCommandBuilder(adapter);
+                var table = new DataTable();
+                adapter.FillSchema(table, SchemaType.Source);
+                adapter.Fill(table);
+                table.Rows[0]["Current_Status"] = (byte)4;
+                adapter.Update(table);
+            }
+            Assert.Equal((byte)4, Scalar("SELECT Current_Status FROM OrderState"));
         }
     }
 }
