@@ -501,12 +501,12 @@ Public Class WorkOrder
         Dim wcSchema As New View.WorkCenterView
 
         For Each row As DataRow In dtWCView.Rows
-            Dim wcGuid As Guid = CType(row(wcSchema.Fn(View.WorkCenterView.Fields.WorkCenterGUID)), Guid)
+            ' The row's key: the order's own work center association (the work center's GUID is shared by every order).
+            Dim wcGuid As Guid = CType(row(wcSchema.Fn(View.WorkCenterView.Fields.GUID)), Guid)
             Dim workCenterStatus As Schema.WorkOrderMain.CurrentStatus = CType(row(wcSchema.Fn(View.WorkCenterView.Fields.Current_Status)), Schema.WorkOrderMain.CurrentStatus)
             ' The status name sent in emails is the enum member name, not its numeric value.
             Dim status As String = workCenterStatus.ToString
             Dim workCenterName As String = row(wcSchema.Fn(View.WorkCenterView.Fields.WorkCenterName)).ToString
-            Dim emailAddress As String = row(wcSchema.Fn(View.WorkCenterView.Fields.CreatedBy_EmailAddress)).ToString
             Dim message As String = ""
             ' A Guid.Empty value is turned into an empty string below, which later writes NULL
             ' and suppresses the assignment email.
@@ -583,7 +583,7 @@ Public Class WorkOrder
 
 
         DACB.AddRawSQLText(" WHERE ")
-        DACB.AddSQLExpression(wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID, False), "=", wcGUID, DbType.Guid)
+        DACB.AddSQLExpression(wcSchema.Fn(WorkOrderWorkCenterAssoc.Fields.GUID, False), "=", wcGUID, DbType.Guid)
         DBC = DACB.BuildDbCommand(True)
         DAOHelper.DB.ExecuteScalar(DBC)
     End Sub

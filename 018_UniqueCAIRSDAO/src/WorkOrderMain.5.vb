@@ -129,6 +129,10 @@ Partial Public Class WorkOrderMain
             newDR = ds.Tables(0).NewRow
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID)) = workOrderGUID
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID))
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.GUID)) = Guid.NewGuid()
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.Time_Frame)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Time_Frame))
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.PositionInTimeFrame)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame))
+            newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.Optional_Stop)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.Optional_Stop))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SiteLocationGUID)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SiteLocationGUID))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.SchedulingOptions)) = drWorkCenter(schWorkFlowCenter.Fn(WorkFlowWorkCenterAssociation.Fields.SchedulingOptions))
             newDR.Item(schWorkOrderWorkCenter.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status)) = cs

@@ -50,7 +50,7 @@ Public Class WorkOrderScreenTests
     Public Sub AnOrderIsCreatedFromTheScreensRowOpenedAndCancelled()
         Dim flow As Guid = Guid.NewGuid, center As Guid = Guid.NewGuid, stop1 As Guid = Guid.NewGuid
         Run($"INSERT INTO Site (GUID, Site) VALUES ('{SiteGuid}', 'Main') ; INSERT INTO WorkFlowMain (GUID, WorkFlow_Name, Disabled, IsTroubleWorkFlow, DaysToCompletion) VALUES ('{flow}', 'Install', 0, 0, 5)")
-        Run($"INSERT INTO WorkCenter (GUID, Work_Center_Name) VALUES ('{center}', 'Install desk') ; INSERT INTO WorkFlowWorkCenterAssociation (GUID, WorkFlowGUID, WorkCenterGUID, Time_Frame, PositionInTimeFrame, NecessaryForClosure) VALUES ('{stop1}', '{flow}', '{center}', 1, 1, 1)")
+        Run($"INSERT INTO WorkCenter (GUID, Work_Center_Name) VALUES ('{center}', 'Install desk') ; INSERT INTO WorkFlowWorkCenterAssociation (GUID, WorkFlowGUID, WorkCenterGUID, Time_Frame, PositionInTimeFrame, Optional_Stop, NecessaryForClosure) VALUES ('{stop1}', '{flow}', '{center}', 1, 1, 0, 1)")
 
         ' The work flow picked: the new record's tables and the work flow's first time frame.
         Dim begin = Send(Model("WorkOrderMain.INSERT.BEGIN", "WorkFlowGUID", flow))
@@ -78,7 +78,7 @@ Public Class WorkOrderScreenTests
         Send(Model("WorkProjectPackageFields.UPDATE.CLOSEPACKAGE", "WorkOrderGUID", order))
         open.ActionKey = "WorkOrder.UPDATE"
         Send(open)
-        Assert.Equal(1, CInt(Scalar($"SELECT COUNT(*) FROM WorkOrderActivity WHERE OrderGUID = '{order}' AND Activity_Note = 'Work Order Saved'")))
+        Assert.Equal(CByte(Unique.CAIRS.Common.Schema.WorkOrderMain.CurrentStatus.Cancelled), CByte(Scalar($"SELECT Current_Status FROM Work_Order_Main WHERE GUID = '{order}' AND Close_Date IS NOT NULL")))
     End Sub
 
     <Fact>

@@ -130,7 +130,6 @@ Namespace Schema
               AttnMsg
               HasChanged
               DisplayName
-              CreatedBy_EmailAddress
           End Enum
       End Class
    End Class
