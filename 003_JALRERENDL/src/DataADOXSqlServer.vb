@@ -922,7 +922,7 @@ Partial Public Class DataADOXSqlServer
                     bSourceHasConstraint = DsSource.Tables(dtSource.TableName).Constraints.Contains(lbl.ConstraintName)
                     If bSourceHasConstraint Then
                         'Make sure it is on the right file group
-                        constrLevel.RecreateConstraintIfInWrongFileGroup(lbl, sFile)
+                        constrLevel.RecreateConstraintIfInWrongFileGroup(lbl, sFile, bDsToCreateHasData)
                     End If
                 End If
                 'Missing Unique constraint will be added

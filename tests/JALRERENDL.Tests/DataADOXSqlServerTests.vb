@@ -1,6 +1,7 @@
 Imports System.Data
 Imports System.Data.SqlClient
 Imports JALREREN.DL
+Imports Unique.Utilities
 Imports Unique.CAIRS.Common.Schema
 
 Public Class DataADOXSqlServerTests
@@ -37,6 +38,43 @@ Public Class DataADOXSqlServerTests
             Assert.Equal(CInt(DataChange.Description.Extra_View_In_Database), CInt(byName("vw_OldView")(sch.Fn(DataChange.Fields.Description))))
             ' A table with no change item is reported with no action, so applying the changes leaves it.
             Assert.Equal(CInt(DataChange.SystemActions.No_Action), CInt(byName("OldTable")(sch.Fn(DataChange.Fields.System_Defined_Action))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnUpdateThatRemakesAnIndexInItsFileGroupAddsBackTheForeignKeysItDropped()
+        Const Db As String = "dbc_fk_rebuild_test"
+        Using master As New SqlConnection(Server & "Database=master")
+            master.Open()
+            Try
+                Execute(master, "DROP DATABASE " & Db)
+            Catch ex As SqlException
+            End Try
+            Execute(master, "CREATE DATABASE " & Db)
+        End Using
+        ' Parent's nonclustered key is in Billing and the table and its index elsewhere: each update finds the index
+        ' out of Billing, drops the foreign keys that refer to Parent to remake it, and must add them back.
+        Dim ds As New DataSet
+        Dim parent As DataTable = ds.Tables.Add("Parent")
+        parent.Columns.Add("GUID", GetType(Guid))
+        parent.Columns.Add("Code", GetType(Integer))
+        Dim key As New ADOMod.BuildConstraintArgs With {.Table = parent, .ClusteringOption = ADOMod.ClusterType.NonClustered, .FileGroup = "Billing"}
+        key.SetFieldsToIndex({"GUID"})
+        ADOMod.CreateUNIQUEConstraint(key)
+        ADOMod.CreateIndexNonUnique(parent, "Code")
+        Dim child As DataTable = ds.Tables.Add("Child")
+        child.Columns.Add("ParentGUID", GetType(Guid))
+        child.Constraints.Add(New ForeignKeyConstraint("FK_Child_Parent_ParentGUID", parent.Columns("GUID"), child.Columns("ParentGUID")))
+
+        Using cn As New SqlConnection(Server & "Database=" & Db)
+            cn.Open()
+            Execute(cn, "ALTER DATABASE " & Db & " ADD FILEGROUP Billing")
+            For run As Integer = 1 To 2
+                Assert.Equal("Success", New DataADOXSqlServer().CreateSourceDatabase(cn, ds, Server & "Database=" & Db))
+                Using cmd As New SqlCommand("SELECT count(*) FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS WHERE CONSTRAINT_TYPE = 'FOREIGN KEY'", cn)
+                    Assert.Equal(1, CInt(cmd.ExecuteScalar()))
+                End Using
+            Next
         End Using
     End Sub
 

@@ -227,9 +227,10 @@ Namespace Root.DAOCore.DDL
         ''' <summary>
         ''' Drops and re-adds cns when its database copy is in a file group other than FileGroup,
         ''' and adds it when it is missing. cns is passed on as a UniqueConstraint, so any other
-        ''' constraint type fails the conversion.
+        ''' constraint type fails the conversion. rebuiltForeignKeys is set to True once the foreign keys
+        ''' referring to the table were dropped, so the caller adds them back.
         ''' </summary>
-        Public Sub RecreateConstraintIfInWrongFileGroup(ByVal cns As Constraint, ByVal FileGroup As String)
+        Public Sub RecreateConstraintIfInWrongFileGroup(ByVal cns As Constraint, ByVal FileGroup As String, Optional ByRef rebuiltForeignKeys As Boolean = False)
             Try
                 ' "Constraint1" is the default name ADO.NET gives an unnamed constraint, and it
                 ' would not match a name in the database.
@@ -243,6 +244,7 @@ Namespace Root.DAOCore.DDL
                             'delete it and add it again, into millenium 
                             'delete all foreign keys that refer to the table to make it possible to delete the constraint/Index
                             m_cmdDeleteAllForeignKeysReferringToTable.Delete(cns.Table.TableName)
+                            rebuiltForeignKeys = True
                             m_cmdDeleteConstraintOrIndex.Delete(InDB.Name, InDB.TableName, InDB.IndexType.ToString)
                             AddMissingUniqueConstraintToSource(cns, FileGroup)
                         End If
