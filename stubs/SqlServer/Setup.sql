@@ -12,6 +12,7 @@ INSERT INTO sys.tds_filegroups VALUES (1, 'PRIMARY', true) ON CONFLICT DO NOTHIN
 CREATE TABLE IF NOT EXISTS sys.tds_files (file_id integer PRIMARY KEY, data_space_id integer NOT NULL, name citext UNIQUE NOT NULL,
   physical_name citext NOT NULL, size integer NOT NULL, growth integer NOT NULL, is_percent_growth boolean NOT NULL);
 CREATE TABLE IF NOT EXISTS sys.tds_spaces (lname text PRIMARY KEY, data_space_id integer NOT NULL);
+ALTER TABLE sys.tds_spaces ADD COLUMN IF NOT EXISTS is_clustered boolean NOT NULL DEFAULT false;
 -- bit columns take 0/1 as on SQL Server: stored (assignment), compared (= and <>)
 UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'int4'::regtype AND casttarget = 'bool'::regtype AND castcontext <> 'a';
 CREATE OR REPLACE FUNCTION sys.tds_bit_eq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 = ($2 <> 0)';
@@ -267,7 +268,8 @@ CREATE OR REPLACE VIEW sys.columns AS
   WHERE c.relnamespace = 'public'::regnamespace AND a.attnum > 0 AND NOT a.attisdropped;
 CREATE OR REPLACE VIEW sys.indexes AS
   SELECT i.indrelid::integer AS object_id, coalesce(n.name, c.relname)::citext AS name, i.indexrelid::integer AS index_id,
-         i.indisunique AS is_unique, i.indisprimary AS is_primary_key, 2 AS type, 'NONCLUSTERED'::citext AS type_desc,
+         i.indisunique AS is_unique, i.indisprimary AS is_primary_key, CASE WHEN si.is_clustered THEN 1 ELSE 2 END AS type,
+         (CASE WHEN si.is_clustered THEN 'CLUSTERED' ELSE 'NONCLUSTERED' END)::citext AS type_desc,
          coalesce(si.data_space_id, st.data_space_id, (SELECT f.data_space_id FROM sys.tds_filegroups f WHERE f.is_default), 1) AS data_space_id
   FROM pg_index i JOIN pg_class c ON c.oid = i.indexrelid LEFT JOIN sys.tds_names n ON n.lname = c.relname
     JOIN pg_class t ON t.oid = i.indrelid LEFT JOIN sys.tds_spaces si ON si.lname = c.relname LEFT JOIN sys.tds_spaces st ON st.lname = t.relname
@@ -307,7 +309,8 @@ BEGIN
 END $$;
 -- file groups and their files (ALTER DATABASE ADD FILEGROUP / MODIFY FILEGROUP ... DEFAULT / ADD FILE / MODIFY FILE), kept as
 -- the catalog shows them; no data is really placed. A table is in the file group its CREATE TABLE names (ON fg) or else the
--- default group of that time; an index or key constraint in the group it names, or else its table's (sys.tds_spaces).
+-- default group of that time; an index or key constraint in the group it names, or else where its table is when it is made
+-- (sys.tds_spaces). A clustered index holds the table's rows: the table goes to the group of its clustered index.
 CREATE OR REPLACE FUNCTION sys.tds_add_filegroup(fg text) RETURNS void LANGUAGE plpgsql AS $$
 BEGIN
   IF EXISTS (SELECT 1 FROM sys.tds_filegroups WHERE name = fg) THEN
@@ -346,6 +349,24 @@ END $$;
 -- a table (fg NULL: the default group) or an index placed in a file group
 CREATE OR REPLACE FUNCTION sys.tds_place(lname text, fg text) RETURNS void LANGUAGE sql AS
   'INSERT INTO sys.tds_spaces VALUES ($1, sys.tds_filegroup_id($2)) ON CONFLICT (lname) DO UPDATE SET data_space_id = excluded.data_space_id';
+-- an index or key constraint (p_ix; NULL: one PostgreSQL named) of table p_tbl; p_clustered NULL: a primary key that names
+-- neither CLUSTERED nor NONCLUSTERED, clustered unless the table has a clustered index already
+CREATE OR REPLACE FUNCTION sys.tds_place_index(p_ix text, p_tbl text, p_fg text, p_clustered boolean) RETURNS void LANGUAGE plpgsql AS $$
+DECLARE id integer; cl boolean := p_clustered;
+BEGIN
+  IF cl IS NULL THEN
+    cl := NOT EXISTS (SELECT 1 FROM pg_index i JOIN pg_class c ON c.oid = i.indexrelid JOIN sys.tds_spaces s ON s.lname = c.relname
+      WHERE i.indrelid = to_regclass(quote_ident(p_tbl)) AND s.is_clustered AND c.relname IS DISTINCT FROM p_ix);
+  END IF;
+  id := CASE WHEN p_fg IS NULL THEN coalesce((SELECT data_space_id FROM sys.tds_spaces WHERE lname = p_tbl), sys.tds_filegroup_id(NULL))
+        ELSE sys.tds_filegroup_id(p_fg) END;
+  IF p_ix IS NOT NULL THEN
+    INSERT INTO sys.tds_spaces VALUES (p_ix, id, cl) ON CONFLICT (lname) DO UPDATE SET data_space_id = excluded.data_space_id, is_clustered = excluded.is_clustered;
+  END IF;
+  IF cl THEN
+    INSERT INTO sys.tds_spaces VALUES (p_tbl, id) ON CONFLICT (lname) DO UPDATE SET data_space_id = excluded.data_space_id;
+  END IF;
+END $$;
 CREATE OR REPLACE VIEW sys.data_spaces AS
   SELECT data_space_id, name, 'FG'::citext AS type, 'ROWS_FILEGROUP'::citext AS type_desc, is_default FROM sys.tds_filegroups;
 CREATE OR REPLACE VIEW sys.filegroups AS SELECT * FROM sys.data_spaces;

@@ -313,18 +313,27 @@ namespace SqlServerStandIn
         }
 
         /// <summary>Where CREATE TABLE puts a table (the file group it names or the default one) and a key or index
-        /// the file group it names (else it stays with its table): recorded for sys.indexes.data_space_id.</summary>
+        /// (the file group it names, else where its table is then): recorded for sys.indexes.data_space_id. A clustered
+        /// key or index holds the table's rows, so the table goes with it (Setup.sql: sys.tds_place_index).</summary>
         static Step Placed(TSqlStatement st, Step step)
         {
             var places = new List<string>();
-            void Place(string name, FileGroupOrPartitionScheme on, bool table)
+            string Group(FileGroupOrPartitionScheme on) => on?.Name?.Value == null ? "NULL" : Lit(on.Name.Value);
+            void Place(string name, FileGroupOrPartitionScheme on)
             {
-                if (name == null || name.StartsWith("#") || (on == null && !table)) return;
-                places.Add("SELECT sys.tds_place(" + Lit(PgName(name)) + ", " + (on?.Name?.Value == null ? "NULL" : Lit(on.Name.Value)) + ")");
+                if (!name.StartsWith("#")) places.Add("SELECT sys.tds_place(" + Lit(PgName(name)) + ", " + Group(on) + ")");
             }
-            void Keys(IEnumerable<ConstraintDefinition> constraints)
+            // clustered NULL: a primary key that names neither, clustered unless its table has a clustered index
+            void Index(string name, SchemaObjectName table, FileGroupOrPartitionScheme on, bool? clustered)
             {
-                foreach (var u in constraints.OfType<UniqueConstraintDefinition>()) Place(u.ConstraintIdentifier?.Value, u.OnFileGroupOrPartitionScheme, false);
+                if (table.BaseIdentifier.Value.StartsWith("#")) return;
+                places.Add("SELECT sys.tds_place_index(" + (name == null ? "NULL" : Lit(PgName(name))) + ", " + Lit(PgName(table.BaseIdentifier.Value))
+                    + ", " + Group(on) + ", " + (clustered == null ? "NULL" : clustered.Value ? "true" : "false") + ")");
+            }
+            void Keys(SchemaObjectName table, IEnumerable<ConstraintDefinition> constraints)
+            {
+                foreach (var u in constraints.OfType<UniqueConstraintDefinition>())
+                    Index(u.ConstraintIdentifier?.Value, table, u.OnFileGroupOrPartitionScheme, u.Clustered ?? (u.IsPrimaryKey ? (bool?)null : false));
             }
             IEnumerable<ConstraintDefinition> All(TableDefinition d) =>
                 d.TableConstraints.Concat(d.ColumnDefinitions.SelectMany(c => c.Constraints));
@@ -338,19 +347,19 @@ namespace SqlServerStandIn
             switch (st)
             {
                 case CreateTableStatement ct when ct.Definition != null:
-                    Place(ct.SchemaObjectName.BaseIdentifier.Value, ct.OnFileGroupOrPartitionScheme, true);
-                    Keys(All(ct.Definition));
+                    Place(ct.SchemaObjectName.BaseIdentifier.Value, ct.OnFileGroupOrPartitionScheme);
+                    Keys(ct.SchemaObjectName, All(ct.Definition));
                     foreach (var c in ct.Definition.ColumnDefinitions) Declared(ct.SchemaObjectName, c.ColumnIdentifier, c.DataType);
                     break;
                 case AlterTableAddTableElementStatement a:
-                    Keys(All(a.Definition));
+                    Keys(a.SchemaObjectName, All(a.Definition));
                     foreach (var c in a.Definition.ColumnDefinitions) Declared(a.SchemaObjectName, c.ColumnIdentifier, c.DataType);
                     break;
                 case AlterTableAlterColumnStatement ac:
                     Declared(ac.SchemaObjectName, ac.ColumnIdentifier, ac.DataType);
                     break;
                 case CreateIndexStatement ci:
-                    Place(ci.Name.Value, ci.OnFileGroupOrPartitionScheme, false);
+                    Index(ci.Name.Value, ci.OnName, ci.OnFileGroupOrPartitionScheme, ci.Clustered == true);
                     break;
                 case ViewStatementBody v:
                     // the T-SQL text the view was made with, as SQL Server's catalog reports it (Setup.sql: sys.sql_modules, INFORMATION_SCHEMA.VIEWS)
