@@ -194,17 +194,19 @@ Partial Public Class WorkOrderMain
             ' This is a DataTable.Select filter, not SQL. Doubling quotes keeps a literal
             ' intact, so Tech's Note becomes 'Tech''s Note'.
             Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID) & " ='" & workOrderGUID.ToString() & "' "
-            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup) & " ='" & strFieldGroup.ToString() & "' "
+            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Table_Name) & " ='" & strFieldGroup.ToString() & "' "
             whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
             'Citation 16771
             If ds.Tables(0).Select(whereclause).Length = 0 Then
                 Dim newDR As DataRow
                 newDR = ds.Tables(0).NewRow
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.GUID)) = Guid.NewGuid()
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID)) = workOrderGUID
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup)) = strFieldGroup
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Table_Name)) = strFieldGroup
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Data_Element_Type)) = strFieldGroup
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name)) = strFieldName
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Required)) = blnRequired
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.HasResolutionInfo)) = blnHasResolution
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.IsOptional)) = Not blnRequired
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.IsComponent)) = blnHasResolution
 
                 ds.Tables(0).Rows.Add(newDR)
             End If
@@ -224,17 +226,19 @@ Partial Public Class WorkOrderMain
             ' workflow says.
             blnHasResolution = True
             Dim whereclause As String = schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID) & " ='" & workOrderGUID.ToString() & "' "
-            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup) & " ='" & strFieldGroup.ToString() & "' "
+            whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Table_Name) & " ='" & strFieldGroup.ToString() & "' "
             whereclause = whereclause & " AND " & schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name) & " ='" & strFieldName.ToString().Replace("'", "''") & "' "
             'Citation 16771
             If ds.Tables(0).Select(whereclause).Length = 0 Then
                 Dim newDR As DataRow
                 newDR = ds.Tables(0).NewRow
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.GUID)) = Guid.NewGuid()
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.OrderGUID)) = workOrderGUID
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup)) = strFieldGroup
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Table_Name)) = strFieldGroup
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Data_Element_Type)) = strFieldGroup
                 newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name)) = strFieldName
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.Required)) = blnRequired
-                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.HasResolutionInfo)) = blnHasResolution
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.IsOptional)) = Not blnRequired
+                newDR.Item(schWorkOrderField.Fn(WorkOrderField.Fields.IsComponent)) = blnHasResolution
 
                 ds.Tables(0).Rows.Add(newDR)
             End If
@@ -350,8 +354,8 @@ Partial Public Class WorkOrderMain
             Dim drWO_Field As DataRow
             Dim drWO_WCA As DataRow
             Dim drFieldPosition As DataRow
-            ' The source row must carry the WorkFlowFieldOld FieldName and FieldGroup columns,
-            ' because the lookup reads them. Each row costs its own round trips to the
+            ' The source row must carry the Field_Name, Table_Name, WorkCenterGUID and Time_Frame
+            ' columns, because the lookups read them. Each row costs its own round trips to the
             ' database.
             drWO_Field = GetWOFieldDataRow(drComp, workOrderGUID)
             drWO_WCA = GetWOWorkCenterDataRow(drComp, workOrderGUID)
@@ -360,7 +364,8 @@ Partial Public Class WorkOrderMain
             ' The work center row is looked up once per source row, and the association values
             ' are copied into each position row.
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.GUID)) = Guid.NewGuid()
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderWorkCenterGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Components are read through the WorkFlowFieldOld SortNumber column, so
             ' dsWorkComps rows must expose that column name. Their positions are used
@@ -381,7 +386,8 @@ Partial Public Class WorkOrderMain
 
             drFieldPosition = dtWOFieldPos.NewRow
             drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.OrderGUID))
-            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.FieldPosition)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.GUID)) = Guid.NewGuid()
+            drFieldPosition(schWorkOrderFieldPosition.Fn(WorkOrderFieldPosition.Fields.OrderWorkCenterGUID)) = drWO_WCA(schWorkOrderWorkCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.GUID))
 
             ' Field positions are shifted past the rows already in the table. For example,
             ' with 2 rows loaded for this work order and 3 components added, iFieldPos is 5,
@@ -468,8 +474,8 @@ Partial Public Class WorkOrderMain
         builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.Standard_Field_Name), "=", _
                              p_drFlowFields(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Field_Name)), DbType.String)
         builder.AddRawSQLText(" AND ")
-        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.FieldGroup), "=", _
-                           p_drFlowFields(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.FieldGroup)), DbType.String)
+        builder.AddSQLExpression(schWorkOrderField.Fn(WorkOrderField.Fields.Table_Name), "=", _
+                           p_drFlowFields(schWorkFlowField.Fn(WorkFlowFieldOld.Fields.Table_Name)), DbType.String)
         adapter.SelectCommand = builder.BuildDbCommand
         adapter.SelectCommand.Connection = dbConn
         adapter.Fill(dt)

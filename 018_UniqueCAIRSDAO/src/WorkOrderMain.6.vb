@@ -30,9 +30,9 @@ Partial Public Class WorkOrderMain
         dc.AddRawSQLText(" WHERE " & tblWOWorkCenterAssoc.TableName & ".")
         ' The caller must pass a flow row that has both the work-center and workflow columns,
         ' because both values are read from it to filter the association table.
-        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID, False)), DbType.Byte)
+        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.WorkCenterGUID, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.WorkCenterGUID, False)), DbType.Guid)
         dc.AddRawSQLText(" AND " & tblWOWorkCenterAssoc.TableName & ".")
-        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.OrderGUID, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.WorkFlowGUID, False)), DbType.Guid)
+        dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.Time_Frame, False), "=", p_drFlowFields(tblWorkFlowWorkCenterAssoc.Fn(WorkFlowWorkCenterAssociation.Fields.Time_Frame, False)), DbType.Byte)
         dc.AddRawSQLText(" AND " & tblWOWorkCenterAssoc.TableName & ".")
         dc.AddSQLExpression(tblWOWorkCenterAssoc.Fn(Unique.CAIRS.Common.Schema.WorkOrderWorkCenterAssoc.Fields.OrderGUID, False), "=", p_workOrderGUID, DbType.Guid)
         daMain.SelectCommand = dc.BuildDbCommand(True)
