@@ -42,9 +42,7 @@ Partial Public Class WorkOrderMain
         Dim origWoDueDate As Date? = ConvHelper.TryDate(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Due_Date), DataRowVersion.Original))
 
 
-        Dim mainPhone As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Contact_Phone)).ToString
         Dim projID As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Alternate_Order_Number)).ToString
-        Dim nsdc As String = newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.NSDC)).ToString
         ' CBool throws on a DBNull IsTrouble, so the row must carry a value.
         Dim isTrouble As Boolean = CBool(newRow.Item(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket)))
 
@@ -57,19 +55,15 @@ Partial Public Class WorkOrderMain
         commandBuilder.AddRawSQLText("UPDATE " & tabWorkOrderMain.TableName)
         commandBuilder.AddRawSQLText(" SET ")
         ' The due date is in the SET list only when the original row held one. The trailing
-        ' comma is needed because the MainPhone and later assignments always follow.
+        ' comma is needed because the Alternate_Order_Number and later assignments always follow.
         If origWoDueDate.HasValue Then
             commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Due_Date), "=", woDueDate, DbType.Date)
             commandBuilder.AddRawSQLText(", ")
         End If
 
-        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Contact_Phone), "=", mainPhone, DbType.String)
-        commandBuilder.AddRawSQLText(", ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Alternate_Order_Number), "=", projID, DbType.String)
         commandBuilder.AddRawSQLText(", ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.Description), "=", description, DbType.String)
-        commandBuilder.AddRawSQLText(", ")
-        commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.NSDC), "=", nsdc, DbType.String)
         commandBuilder.AddRawSQLText(", ")
         commandBuilder.AddSQLExpression(tabWorkOrderMain.Fn(Schema.WorkOrderMain.Fields.IsTroubleTicket), "=", isTrouble, DbType.Boolean)
         commandBuilder.AddRawSQLText(" WHERE ")

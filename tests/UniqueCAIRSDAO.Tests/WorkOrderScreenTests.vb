@@ -3,7 +3,7 @@ Imports WindowsServiceController
 
 ''' <summary>
 ''' The order screen's keys with the input it gives (frm_WorkOrderDetail): a work flow picked, the new
-''' order created from the row it fills, opened, and cancelled (the screen's delete); and the records
+''' order created from the row it fills, opened, its header saved, and cancelled (the screen's delete); and the records
 ''' its neighbours open: a billed assignment made for a record that has none, the package wizard's
 ''' package list and its package fields.
 ''' </summary>
@@ -51,6 +51,10 @@ Public Class WorkOrderScreenTests
         Dim flow As Guid = Guid.NewGuid, center As Guid = Guid.NewGuid, stop1 As Guid = Guid.NewGuid
         Run($"INSERT INTO Site (GUID, Site) VALUES ('{SiteGuid}', 'Main') ; INSERT INTO WorkFlowMain (GUID, WorkFlow_Name, Disabled, IsTroubleWorkFlow, DaysToCompletion) VALUES ('{flow}', 'Install', 0, 0, 5)")
         Run($"INSERT INTO WorkCenter (GUID, Work_Center_Name) VALUES ('{center}', 'Install desk') ; INSERT INTO WorkFlowWorkCenterAssociation (GUID, WorkFlowGUID, WorkCenterGUID, Time_Frame, PositionInTimeFrame, Optional_Stop, NecessaryForClosure) VALUES ('{stop1}', '{flow}', '{center}', 1, 1, 0, 1)")
+        ' The work center asks for a custom field (optional) and a circuit (required).
+        Dim field As Guid = Guid.NewGuid
+        Run($"INSERT INTO WorkFlowCustomField (GUID, Field_Name, Field_Type) VALUES ('{field}', 'Jack', 0) ; INSERT INTO WorkFlowFieldAssociation (GUID, WorkFlowWorkCenterAssocGUID, WorkFlowCustomFieldGUID, Required, Position) VALUES (NEWID(), '{stop1}', '{field}', 0, 1)")
+        Run($"INSERT INTO WorkFlowComponentAssociation (GUID, WorkFlowWorkCenterAssocGUID, Data_Component, Required, Position) VALUES (NEWID(), '{stop1}', 1, 1, 1)")
 
         ' The work flow picked: the new record's tables and the work flow's first time frame.
         Dim begin = Send(Model("WorkOrderMain.INSERT.BEGIN", "WorkFlowGUID", flow))
@@ -69,9 +73,20 @@ Public Class WorkOrderScreenTests
         sent.Tables.Add(main)
         Send(Model("WorkOrderMain.INSERT", "DataSet", sent, "WorkFlowGUID", flow))
         Assert.Equal(CByte(Unique.CAIRS.Common.Schema.WorkOrderMain.CurrentStatus.Open), CByte(Scalar($"SELECT Current_Status FROM WorkOrderWorkCenterAssoc WHERE OrderGUID = '{order}' AND WorkCenterGUID = '{center}'")))
+        ' The order's fields, each placed at the work center: components first, then the fields after them.
+        Dim placed = "SELECT COUNT(*) FROM WorkOrderField f JOIN WorkOrderFieldPosition p ON p.OrderFieldGUID = f.GUID JOIN WorkOrderWorkCenterAssoc c ON c.GUID = p.OrderWorkCenterGUID WHERE f.OrderGUID = '{0}' AND c.WorkCenterGUID = '{1}' AND "
+        Assert.Equal(1, CInt(Scalar(String.Format(placed, order, center) & "f.Table_Name = 'Component' AND f.Standard_Field_Name = 'Circuit' AND f.IsOptional = 0 AND f.IsComponent = 1 AND p.FieldPosition = 1")))
+        Assert.Equal(1, CInt(Scalar(String.Format(placed, order, center) & "f.Table_Name = 'Custom Fields' AND f.Standard_Field_Name = 'Jack' AND f.IsOptional = 1 AND f.Data_Element_Type = 'Custom Fields' AND p.FieldPosition = 2")))
 
         ' Open, then cancel as clsWorkOrder does: the static row's status and close date, the package closed, the order saved.
         Dim open = Send(Model("WorkOrder.SELECT", "GUID", order, "WorkOrderGUID", order))
+        ' The header edited and saved as UpdateWorkOrderHeader sends it: the header table alone.
+        Dim header As DataTable = DirectCast(open.HashTable("DataSet"), DataSet).Tables("WorkOrderHeader").Copy
+        header.Rows(0)("Description") = "Second line"
+        Dim headerSet As New DataSet
+        headerSet.Tables.Add(header)
+        Send(Model("WorkOrderMain.UPDATE.HEADERONLY", "DataSet", headerSet, "WorkOrderGUID", order))
+        Assert.Equal("Second line", Scalar($"SELECT Description FROM Work_Order_Main WHERE GUID = '{order}'"))
         Dim statics = DirectCast(open.HashTable("DataSet"), DataSet).Tables("WorkOrderStatic").Rows(0)
         statics("Current_Status") = Unique.CAIRS.Common.Schema.WorkOrderMain.CurrentStatus.Cancelled
         statics("Close_Date") = Now

@@ -71,7 +71,6 @@ Namespace Schema
 			Order_Trouble_Misc_29
 			Order_Trouble_Misc_30
 			Portal_Created_By_Subscriber_GUID
-			NSDC
 			StatusSequence
 			StreetGUID
 			PowerGroupGUID
@@ -213,7 +212,6 @@ Namespace Schema
 			m_DbFields.Add(New DBField(TableName, Fields.Order_Trouble_Misc_30.ToString, False, GetType(String), 200, DbFieldDefault.Other, , , , "Misc field for ticket."))
 			m_DbFields.Add(New DBField(TableName, Fields.Portal_Created_By_Subscriber_GUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other))
 			' Header values the order screens save and the order creation fills in.
-			m_DbFields.Add(New DBField(TableName, Fields.NSDC.ToString, False, GetType(String), 50, DbFieldDefault.Other, , , , "NSDC of the order."))
 			m_DbFields.Add(New DBField(TableName, Fields.StatusSequence.ToString, False, GetType(Integer), 0, DbFieldDefault.Other, , , , "Sequence of the order's status changes; a new order starts at 0."))
 			m_DbFields.Add(New DBField(TableName, Fields.StreetGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, , , , "Street of the order."))
 			m_DbFields.Add(New DBField(TableName, Fields.PowerGroupGUID.ToString, False, GetType(Guid), 0, DbFieldDefault.Other, , , , "Power group of the order."))
