@@ -43,7 +43,7 @@ Partial Public Class frm_WorkOrderDetail
         If CtlWorkOrderInfo1.utxWorkOrderNumber.Text = String.Empty Then Return False
         If CtlWorkOrderInfo1.utxDueDate.Text = String.Empty Then Return False
 
-        Dim dtAmc As DataTable = amcWorkOrder1.DisplayData.Tables("WorkOrderMain")
+        Dim dtAmc As DataTable = amcWorkOrder1.DisplayData.Tables("Work_Order_Main")
         Dim wom As New WorkOrderMain
 
         If dtAmc Is Nothing Then Return False
@@ -202,15 +202,15 @@ Partial Public Class frm_WorkOrderDetail
         Dim dsWorkOrder As New DataSet()
         ' Copy() detaches the sent table from m_dsWorkOrder, so the callback can swap the
         ' "DataSet" entry without touching the form's own data.
-        dsWorkOrder.Tables.Add(m_dsWorkOrder.Tables("WorkOrderMain").Copy())
-        CopyFieldValues(dsWorkOrder, m_dsWorkOrder.Tables("WorkOrderMain"))
+        dsWorkOrder.Tables.Add(m_dsWorkOrder.Tables("Work_Order_Main").Copy())
+        CopyFieldValues(dsWorkOrder, m_dsWorkOrder.Tables("Work_Order_Main"))
 
         ' test guid
         Dim tempGuid As Guid? = New Guid?
         ' The organisation GUID is read by column position 14, not by name, so reordering the
         ' WorkOrderMain columns changes which value is sent as OrgGUID. It is added only when
         ' the value converts to a Guid.
-        tempGuid = GuidHelper.ObjectToNullableGuid(m_dsWorkOrder.Tables("WorkOrderMain").Rows(0).Item(14))
+        tempGuid = GuidHelper.ObjectToNullableGuid(m_dsWorkOrder.Tables("Work_Order_Main").Rows(0).Item(14))
         If tempGuid.HasValue Then modelState.HashTable.Add("OrgGUID", tempGuid)
         modelState.HashTable.Add("DataSet", dsWorkOrder)
         modelState.HashTable.Add("WorkFlowGUID", m_WorkFlowGUID)
@@ -242,10 +242,10 @@ Partial Public Class frm_WorkOrderDetail
     ''' target DBNull beside a source "" stays DBNull.
     ''' </summary>
     Private Sub CopyFieldValues(ByRef TargetDataSet As DataSet, ByRef sourceTable As DataTable)
-        Dim dr As DataRow = TargetDataSet.Tables("WorkOrderMain").Rows(0)
+        Dim dr As DataRow = TargetDataSet.Tables("Work_Order_Main").Rows(0)
         Dim drSource As DataRow = sourceTable.Rows(0)
 
-        For Each col As DataColumn In TargetDataSet.Tables("WorkOrderMain").Columns
+        For Each col As DataColumn In TargetDataSet.Tables("Work_Order_Main").Columns
             If dr(col.ColumnName).ToString <> drSource(col.ColumnName).ToString Then
                 dr(col.ColumnName) = drSource(col.ColumnName)
             End If
@@ -366,7 +366,7 @@ Partial Public Class frm_WorkOrderDetail
         m_headerLoading = True
 
         Try
-            Dim dr As DataRow = m_dsWorkOrder.Tables("WorkOrderMain".ToString).Rows(0)
+            Dim dr As DataRow = m_dsWorkOrder.Tables("Work_Order_Main").Rows(0)
             dr(WorkOrderMain.Fields.Portal_Request.ToString()) = utxPortalRequest.Text
             dr(WorkOrderMain.Fields.Description.ToString()) = utxDescription.Text
             dr(WorkOrderMain.Fields.Order_Number.ToString()) = CtlWorkOrderInfo1.utxWorkOrderNumber.Text
@@ -374,7 +374,7 @@ Partial Public Class frm_WorkOrderDetail
             Dim ioName As String = WorkOrderMain.Fields.Alternate_Order_Number.ToString
             ' The length check runs after the earlier fields are written, so a False return
             ' leaves those fields already changed in the row.
-            If Len(CtlWorkOrderInfo1.utxAltOrderNumber.Text) > m_dsWorkOrder.Tables("WorkOrderMain").Columns(ioName).MaxLength Then
+            If Len(CtlWorkOrderInfo1.utxAltOrderNumber.Text) > m_dsWorkOrder.Tables("Work_Order_Main").Columns(ioName).MaxLength Then
                 DisplayMessage.ShowErrorForm(Me, New UniqueException(ioName & " value exceeds field length."), ExceptionMessageBoxSymbol.Question, "")
                 Return False
             End If

@@ -84,4 +84,19 @@ Public Class AddModifyDisplayControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ANewRecordsEmptyTableGetsTheRowTheFormFills()
+        ' An INSERT.BEGIN's DataSet: the record table after another, with no row.
+        Dim ds As DataSet = NewRecord()
+        Dim order As DataTable = NewRecord().Tables(0).Clone
+        order.TableName = "Order"
+        ds.Tables.Add(order)
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(ds, order)
+            Assert.Same(order, amc.DisplayTable)
+            order.Rows(0)("Note") = "new"
+            Assert.False(amc.ValidateAMCData(False))
+        End Using
+    End Sub
+
 End Class

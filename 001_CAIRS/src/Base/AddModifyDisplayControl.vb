@@ -350,11 +350,10 @@ Partial Public Class AddModifyDisplayControl
         If isReadOnly Then MakeReadOnly(Activation.NoEdit)
     End Sub
 
-    ''' <summary>Shows the first record of a DataSet with the fields a display table lists.</summary>
+    ''' <summary>Shows the first record of a table of the DataSet.</summary>
     Public Sub Initialize(ByVal ds As DataSet, ByVal displayTable As DataTable, Optional ByVal p_modelState As Unique.Utilities.ModelState = Nothing)
         m_modelState = p_modelState
-        m_displayTable = displayTable
-        Bind(ds, 0)
+        Bind(ds, ds.Tables.IndexOf(displayTable))
     End Sub
 
     ''' <summary>Shows the rows of a view of the record table (its row filter picks the records shown).</summary>
@@ -380,6 +379,11 @@ Partial Public Class AddModifyDisplayControl
             If DisplayView IsNot Nothing AndAlso DisplayView.Table Is ds.Tables(tableIndex) Then
                 m_grid.DataSource = DisplayView
             Else
+                ' An empty table is a new record (an INSERT.BEGIN's): the control adds the row that the form fills; its required fields are checked before the save.
+                If ds.Tables(tableIndex).Rows.Count = 0 Then
+                    ds.EnforceConstraints = False
+                    ds.Tables(tableIndex).Rows.Add(ds.Tables(tableIndex).NewRow())
+                End If
                 m_grid.DataSource = ds.Tables(tableIndex)
             End If
             FormatColumns()
