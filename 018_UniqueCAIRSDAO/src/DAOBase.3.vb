@@ -1011,6 +1011,7 @@ Partial Public Class DAOBase
 
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)) = primaryName
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Type)) = schAssoc.AssignmentType
+        If primaryData.SiteGUID <> Guid.Empty Then dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID)) = primaryData.SiteGUID
         Dim nowTime As DateTime? = DateTime.Now
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Install_Date)) = nowTime
         dr(schBillAssn.Fn(Schema.BilledAssignment.Fields.Last_Billed_Date)) = nowTime
