@@ -160,10 +160,10 @@ Public Class Subscribers : Inherits DAOBase
         ' Assumes the saved view table holds at least one row; the first row is the one
         ' treated as the subscriber being updated.
         Dim dr As DataRow = dt.Rows(0)
-        ' BA_GUID is the billing account and GUID is the subscriber. Despite the variable
+        ' BillingAccountGUID is the billing account and GUID is the subscriber. Despite the variable
         ' names, oldAccountGUID is passed as the account and newAccountGUID as the subscriber.
-        If Not dr(view.Fn(SubscriberBillingAccountView.Fields.GUID)) Is DBNull.Value Then
-            oldAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.GUID))
+        If Not dr(view.Fn(SubscriberBillingAccountView.Fields.BillingAccountGUID)) Is DBNull.Value Then
+            oldAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.BillingAccountGUID))
             newAccountGUID = dr(view.Fn(SubscriberBillingAccountView.Fields.GUID))
             ' Only the message is carried into the UniqueException. The original exception
             ' type and stack trace are not kept.
@@ -214,7 +214,7 @@ Public Class Subscribers : Inherits DAOBase
     End Sub
 
     ''' <summary>
-    ''' Unlike DoUpdate, an insert creates a link only when BA_GUID is set, never clears one,
+    ''' Unlike DoUpdate, an insert creates a link only when BillingAccountGUID is set, never clears one,
     ''' and sends no portal email.
     ''' </summary>
     Protected Overloads Overrides Sub DoInsert(ByVal p_modelState As ModelState)
@@ -227,8 +227,8 @@ Public Class Subscribers : Inherits DAOBase
         ' If the view table is absent the association step is skipped. When the table is
         ' present, it must have at least one row.
         If dt IsNot Nothing Then
-            If Not dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.GUID)) Is DBNull.Value Then
-                oldAccountGUID = dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.GUID))
+            If Not dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.BillingAccountGUID)) Is DBNull.Value Then
+                oldAccountGUID = dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.BillingAccountGUID))
                 newAccountGUID = dt.Rows(0)(view.FN(SubscriberBillingAccountView.Fields.GUID))
                 Try
                     ProcessSubAcctAssoc(oldAccountGUID, newAccountGUID)
