@@ -307,14 +307,14 @@ Public Class Subscribers : Inherits DAOBase
     Protected Overrides Sub DoDelete(ByVal p_ModelState As ModelState)
         Dim mSetMain As New Common.Schema.SetMain
         Dim subGuid As Guid = GuidHelper.ObjectToGuid(p_ModelState.HashTable("GUID"))
-        Dim fSubGuid As New Unique.Utilities.Search.SearchItem(mSetMain.Fn(Common.Schema.SetMain.Fields.Subscriber), Unique.Utilities.Search.Operative.Equal, subGuid)
+        Dim fSubGuid As New Unique.Utilities.Search.SearchItem(mSetMain.Fn(Common.Schema.SetMain.Fields.SubscriberGUID), Unique.Utilities.Search.Operative.Equal, subGuid)
         ' check if the subscriber being deleted is assigned to a Unique.WOGen.Set, if so set is set to NULL
         Dim dt As DataTable = DoSelectWithoutDisplay(mSetMain.TableName, fSubGuid, True)
 
         ' The update is issued only when at least one set references the subscriber.
         If dt.Rows.Count > 0 Then
             For Each row As DataRow In dt.Rows
-                row(mSetMain.Fn(Common.Schema.SetMain.Fields.Subscriber)) = System.DBNull.Value
+                row(mSetMain.Fn(Common.Schema.SetMain.Fields.SubscriberGUID)) = System.DBNull.Value
             Next row
 
             DoUpdateWithoutDisplay(dt)
