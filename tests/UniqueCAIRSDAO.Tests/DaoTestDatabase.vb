@@ -72,6 +72,7 @@ Public NotInheritable Class DaoTestDatabase
             Case DbFieldDefault.NumberOne : Return " DEFAULT 1"
             Case DbFieldDefault.NumberOneHundred : Return " DEFAULT 100"
             Case DbFieldDefault.MinusOne : Return " DEFAULT -1"
+            Case DbFieldDefault.NEWGUID : Return " DEFAULT NEWID()"
         End Select
         Return String.Empty
     End Function
