@@ -72,7 +72,7 @@ Public NotInheritable Class DaoTestDatabase
             Case DbFieldDefault.NumberOne : Return " DEFAULT 1"
             Case DbFieldDefault.NumberOneHundred : Return " DEFAULT 100"
             Case DbFieldDefault.MinusOne : Return " DEFAULT -1"
-            Case DbFieldDefault.NEWGUID : Return " DEFAULT NEWID()"
+            Case DbFieldDefault.NEWGUID : Return If(c.DataType Is GetType(Guid), " DEFAULT NEWID()", "")
         End Select
         Return String.Empty
     End Function
