@@ -226,6 +226,8 @@ Partial Friend Class BillExecution
             ' This is set only after ExecuteBill returns, so a failed run never gets a
             ' completion time.
             currentBill.CompletionTime = DateTime.Now
+            ' The balance this statement closes with, which the next bill takes as its previous balance.
+            currentBill.CurrentRow(currentBill(BilledHistory.Fields.StatementBalance)) = Common.Helpers.DAOCore.Billing.BaseBilledHistoryBalance.NewBalanceData(currentBill).BalanceDue
             Dim isCurrentRowFirstRow As Boolean = (currentBill.CurrentRow Is DirectCast(p_modelState.HashTable("DataSet"), DataSet).Tables(0).Rows(0))
 
             ' A balance-only run saves nothing: changes are accepted locally so the row is no
