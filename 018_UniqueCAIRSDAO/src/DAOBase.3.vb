@@ -652,7 +652,7 @@ Partial Public Class DAOBase
         'If a change is found proceed to adjust billed assignment records.
         Dim oldBasName As String = drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name)).ToString
         Dim billedAssignmentSiteGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.SiteGUID)))
-        Dim billedAssignmentParentGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.ParentGUID)))
+        Dim billedAssignmentParentGUID As Guid = GuidHelper.ObjectToGuid(drBilledAssignment(schBillAssn.Fn(Schema.BilledAssignment.Fields.GUID)))
 
         Dim blnChangeDetected As Boolean = False
         If oldBasName <> data.PrimaryName Then blnChangeDetected = True
@@ -771,7 +771,6 @@ Partial Public Class DAOBase
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ParentGUID) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type) & ",")
-            builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemGUID) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Install_Date) & ",")
             builder.AddRawSQLText(schAssnBill.Fn(Schema.BilledAssignment.Fields.Delete_Date) & ",")
@@ -784,8 +783,6 @@ Partial Public Class DAOBase
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Number_or_Name), oldAssnName, DbType.String)
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.Item_Type)), DbType.Byte)
-            builder.AddCommaToSQLText()
-            builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemGUID), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.ItemGUID)), DbType.Guid)
             builder.AddCommaToSQLText()
             builder.AddSQLParameter(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID), rowBillAssn.Item(schAssnBill.Fn(Schema.BilledAssignment.Fields.SiteGUID)), DbType.Guid)
             builder.AddCommaToSQLText()

@@ -34,6 +34,39 @@ Public Class CircuitBilledAssignmentSaveTests
 End Class
 
 ''' <summary>
+''' A circuit renamed on its screen renames its billed assignment and keeps the old name as a
+''' closed row under it.
+''' </summary>
+Public Class CircuitRenameBilledAssignmentTests
+    Implements IClassFixture(Of DaoTestDatabase)
+
+    Private ReadOnly m_db As DaoTestDatabase
+
+    Public Sub New(db As DaoTestDatabase)
+        m_db = db
+        Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
+        db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings",
+                        "Circuit", "CircuitType", "OrgData", "SubscriberMain", "TCOSubscribers", "TCOMain", "ComponentSubscriberView", "BilledAssignment", "BilledAssignmentCircuitAssoc")
+    End Sub
+
+    <Fact>
+    Public Sub RenamedCircuitRenamesItsBilledAssignment()
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO Circuit (GUID, SiteGUID, Circuit_Name, Trouble_Restoration_Priority, Default_Needed_Paths, Official) VALUES ('5eed0000-0000-4000-8000-000000000011', NEWID(), 'CKT-1', '1', 1, 1)")
+        Dim ms As New ModelState("Circuit.SELECT")
+        ms.HashTable("GUID") = New Guid("5eed0000-0000-4000-8000-000000000011")
+        WinServiceController.TransferControl(ms, True, False)
+        Dim save As New ModelState("Circuit.UPDATE")
+        save.HashTable("DataSet") = ms.HashTable("DataSet")
+        DirectCast(save.HashTable("DataSet"), DataSet).Tables(0).Rows(0)("Circuit_Name") = "CKT-2"
+
+        WinServiceController.TransferControl(save, True, False)
+
+        Assert.Equal(1, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT COUNT(*) FROM BilledAssignment WHERE Item_Number_or_Name = 'CKT-2'")))
+        Assert.Equal(1, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT COUNT(*) FROM BilledAssignment WHERE Item_Number_or_Name = 'CKT-1' AND Delete_Date IS NOT NULL")))
+    End Sub
+End Class
+
+''' <summary>
 ''' A subscriber's save links the billing account of its BillingAccountGUID; its delete frees the
 ''' sets that name it.
 ''' </summary>
