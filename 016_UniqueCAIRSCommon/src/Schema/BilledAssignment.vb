@@ -288,7 +288,6 @@ Partial Public Class BilledAssignment
         DELETE_DATE
         SiteGUID
         BillingEndDate
-        ItemGUID
         BilledAssignmentParentGUID
         BasType
         DeleteDate
