@@ -52,8 +52,12 @@ Public Class SearchCategoryHelper(Of C, P)
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Profile, Utilities.Solr.SolrConstants.Entity.Profile, View.GlobalSearchProfile.Fields.PrimarySearchField_Profile_Name.ToString, GetType(View.GlobalSearchProfile), "Profiles")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.User, Utilities.Solr.SolrConstants.Entity.User, View.GlobalSearchUser.Fields.PrimarySearchField_User_Name.ToString, GetType(View.GlobalSearchUser), "Users")
 
-        ' These three categories have no primary field or schema type and all use the menu key
-        ' "cairs". They can only be reached by CategoryKey.
+        ' These categories have no primary field or schema type and all use the menu key
+        ' "cairs". They can only be reached by CategoryKey. Menu, Action and View are the client's
+        ' menu, form action and form view documents (IndexMenuActionView).
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Menu, Utilities.Solr.SolrConstants.Entity.Menu, Nothing, Nothing, "cairs")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Action, Utilities.Solr.SolrConstants.Entity.Action, Nothing, Nothing, "cairs")
+        AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.View, Utilities.Solr.SolrConstants.Entity.View, Nothing, Nothing, "cairs")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.ClientOnlinePartnerOnline, Utilities.Solr.SolrConstants.Entity.COSIT, Nothing, Nothing, "cairs")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Release, Utilities.Solr.SolrConstants.Entity.ReleaseNotes, Nothing, Nothing, "cairs")
         AddItemToDictionary(Utilities.GlobalSearch.SearchCategoryDefinition.CategoryKey.Glossary, Utilities.Solr.SolrConstants.Entity.Glossary, Nothing, Nothing, "cairs")
