@@ -10,7 +10,7 @@ Imports CAIRS.ControlUtilities.Storage.GlobalSearchRecent
 ''' is on). It hosts the toolkit's results view (Unique.WPFToolKit.GlobalSearchResults: results,
 ''' category facets, pager, recent searches and records). The main window opens it when the text
 ''' of its global search box changes; the search runs on the server (GlobalSearch.LIST with
-''' "GlobalSearch.Query", "GlobalSearch.CategoryKey" and "ResultStartIndex"; the engine's XML comes
+''' "GlobalSearch.Query", "GlobalSearch.CategoryKey", "ResultStartIndex" and the search tokens; the engine's XML comes
 ''' back as "GlobalSearch.Results"). Opening a result opens its record through the client's search
 ''' helper (one record window per category). The recent searches and records are kept in the
 ''' user's local storage (GlobalSearchRecentPersistenceManager).
@@ -21,6 +21,7 @@ Public Class FrmSearchResultMenu
     Private ReadOnly m_host As New System.Windows.Forms.Integration.ElementHost With {.Dock = DockStyle.Fill}
     Private WithEvents m_results As New Unique.WPFToolKit.GlobalSearchResults
     Private WithEvents m_menuForm As FrmMenu
+    Private ReadOnly m_searchModel As New CAIRS.GlobalSearch.SearchListModelBuilder
 
     Public Sub New(ByVal e As NewCAIRSMenuFormEventArgs)
         MyBase.New(e)
@@ -52,10 +53,7 @@ Public Class FrmSearchResultMenu
             m_results.DoHideSearchResult()
             Return
         End If
-        Dim ms As New ModelState(Common.Actions.GlobalSearch.List)
-        ms.HashTable("GlobalSearch.Query") = query
-        ms.HashTable("GlobalSearch.CategoryKey") = category
-        ms.HashTable("ResultStartIndex") = startIndex
+        Dim ms As ModelState = m_searchModel.Build(query, category, startIndex)
         If Not WinController.TransferControl(ms, Me, True) Then
             m_results.SetStatus("The search could not be run.", System.Windows.Media.Brushes.Red)
             Return
