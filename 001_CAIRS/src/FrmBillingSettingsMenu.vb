@@ -7,7 +7,7 @@ Imports Unique.Utilities.Menu
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
-''' Menu form listing the system settings whose SettingType is "Billing Settings", with optional
+''' Menu form listing the system settings whose Category is "Billing", with optional
 ''' default customer code and metadata import/export actions.
 ''' </summary>
 Public Class FrmBillingSettingsMenu
@@ -110,7 +110,7 @@ Public Class FrmBillingSettingsMenu
         GenericEdit.ShowForm(groupGuid, name)
     End Sub
     ''' <summary>
-    ''' Limits the grid to rows whose SettingType equals "Billing Settings". The filter reaches the
+    ''' Limits the grid to rows whose Category equals "Billing". The filter reaches the
     ''' grid through the model state under this key.
     ''' </summary>
     Protected Overrides Function InitForm_DoInit_InitGrid(ByVal listActionKey As String) As Boolean
@@ -118,7 +118,7 @@ Public Class FrmBillingSettingsMenu
         'need to filter out for my type of field
         Dim searchItem As New List(Of Utilities.Search.Item)
         Dim rsData As New Common.Schema.SystemSettings
-        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "Billing Settings"))
+        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "Billing", DbType.String))
         Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND, searchItem)
         m_ModelState.HashTable.Add("SearchController_SearchGroup", searchGrp)
         grdPickList.InitControl(m_ModelState, False, True, True)
