@@ -22,10 +22,10 @@ Public Class FrmVendorMediaGroupListMenu
     ''' <summary>
     ''' Column name of the file GUID. It is used to read the selected row in the file-imports view.
     ''' </summary>
-    Private fldFGuid As String = schVMIFile.Fn(VendorMediaImportProjectFile.Fields.FileGUID, False)
+    Private fldFGuid As String = schVMIFile.Fn(VendorMediaImportProjectFile.Fields.GUID, False)
 
     Private schFile As New VendorMediaImportProjectFile
-    Private fldGUID As String = schFile.Fn(VendorMediaImportProjectFile.Fields.FileGUID, False)
+    Private fldGUID As String = schFile.Fn(VendorMediaImportProjectFile.Fields.GUID, False)
 
 
     Private Class CustomKeys

@@ -162,7 +162,6 @@ Namespace Schema
             Record_Import_Count
             Import_Fail_Count
             Total_Cost
-            FileGUID
             Filename
             VendorMediaProjectGroupGUID
             OriginalFilePath
