@@ -100,14 +100,14 @@ Public Class FrmBillingSettingsMenu
     End Sub
 
     ''' <summary>
-    ''' Both the GUID and Name cells must hold values, because CStr on DBNull throws.
+    ''' Both the Name and Category cells must hold values, because CStr on DBNull throws.
     ''' </summary>
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim GenericEdit As New Frm_SettingsSystemSettingsDetailsGenMenu(AddressOf Me.CallBack, Me.DisplayOptionForForm)
         Dim rsData As New Common.Schema.SystemSettings
-        Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.GUID)).Value))
         Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Setting_Name)).Value))
-        GenericEdit.ShowForm(groupGuid, name)
+        Dim category As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Category)).Value))
+        GenericEdit.ShowForm(name, category)
     End Sub
     ''' <summary>
     ''' Limits the grid to rows whose Category equals "Billing". The filter reaches the
