@@ -41,12 +41,12 @@ Public Class Frm_SettingsEmailSettingsGenMenu
     End Function
 
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(row As Infragistics.Win.UltraWinGrid.UltraGridRow)
-        ' The User_Id and Description cell values of the chosen row are what identify the record
+        ' The name and category cell values of the chosen row are what identify the record
         ' for the details form.
         Dim m_frmSystemSettingsDetails As New Frm_SettingsSystemSettingsDetailsGenMenu(New FrmGenericEditMain.Callback(AddressOf CallBack), DisplayOptionForForm)
         Dim settingsSchema As New SystemSettings
         Dim userid As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.Setting_Name)).Value.ToString
-        Dim systemSettingsCode As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.System_Setting_Description)).Value.ToString
+        Dim systemSettingsCode As String = row.Cells(settingsSchema.Fn(SystemSettings.Fields.Category)).Value.ToString
 
         m_frmSystemSettingsDetails.ShowForm(userid, systemSettingsCode)
 
@@ -62,9 +62,9 @@ Public Class Frm_SettingsEmailSettingsGenMenu
     Protected Overrides Function InitForm_DoInit_InitGrid(listActionKey As String) As Boolean
         Dim initState As New ModelState(listActionKey)
         Dim items As New List(Of Unique.Utilities.Search.Item)
-        ' Restricts the list to settings whose Description equals "EMail", so only email settings
+        ' Restricts the list to settings whose Category equals "EMail", so only email settings
         ' are shown.
-        items.Add(New Unique.Utilities.Search.Item(SystemSettings.Fields.System_Setting_Description.ToString, "=", "EMail", DbType.String, "", SimpleSqlFunctionType.None))
+        items.Add(New Unique.Utilities.Search.Item(SystemSettings.Fields.Category.ToString, "=", "EMail", DbType.String, "", SimpleSqlFunctionType.None))
         Dim group As New Group(SearchOperator.And, items)
         initState.HashTable.Add("SearchController_SearchGroup", group)
         grdPickList.InitControl(initState, False, True, True)
