@@ -1,0 +1,84 @@
+Imports System.Configuration
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+
+''' <summary>
+''' Menu forms as the navigation bar makes them (FormClassAndInstance: the form's type with a
+''' NewCAIRSMenuFormEventArgs): their images, and the system settings menus' lists.
+''' </summary>
+Public Class MenuFormResourceTests
+
+    Private Shared Function Create(formType As Type) As CAIRS.CAIRSMenuForm
+        Return DirectCast(Activator.CreateInstance(formType, New Object() {New CAIRS.NewCAIRSMenuFormEventArgs()}), CAIRS.CAIRSMenuForm)
+    End Function
+
+    <Fact>
+    Public Sub TheImageListFormsGetTheImagesTheyName()
+        ' The designer's image lists read a stream from the form's resources; the others add My.Resources images.
+        For Each formType In {GetType(CAIRS.FrmArchiveRestoreMenu), GetType(CAIRS.FrmMissingUnbilledAuthcodeMenu), GetType(CAIRS.FrmPaymentHistoryMenu2)}
+            Using frm As CAIRS.CAIRSMenuForm = Create(formType)
+                Dim list As ImageList = frm.GetType().GetProperty("ImageList1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm)
+                Assert.Equal(2, list.Images.Count)
+            End Using
+        Next
+        ' These two reach the server or the navigation bar (WPF) as they open: their designer's streams are read as it reads them.
+        For Each stream In {New With {.Form = GetType(CAIRS.FrmImportCoreData), .Name = "ImageList1.ImageStream"}, New With {.Form = GetType(CAIRS.Frm_SettingsSecurityMonitor), .Name = "ImageList.ImageStream"}}
+            Using list As New ImageList
+                list.ImageStream = CType(New Global.System.ComponentModel.ComponentResourceManager(stream.Form).GetObject(stream.Name), ImageListStreamer)
+                Assert.Equal(1, list.Images.Count)
+            End Using
+        Next
+        For Each formType In {GetType(CAIRS.FrmCALTETIXDeviceMenu), GetType(CAIRS.FrmDSNMenu), GetType(CAIRS.FrmFeatureKeyTemplateList),
+                              GetType(CAIRS.FrmFeatureManagementMenu), GetType(CAIRS.FrmFeaturePkgList), GetType(CAIRS.FrmFKMList), GetType(CAIRS.Frm_SettingsEmailSettingsGenMenu)}
+            Using frm As CAIRS.CAIRSMenuForm = Create(formType)
+                Assert.True(frm.GetImageListForActionItems().Images.Count > 0, formType.Name)
+            End Using
+        Next
+    End Sub
+
+    Private Shared Sub Execute(connection As String, sql As String)
+        Using c As New SqlConnection(connection)
+            c.Open()
+            Call New SqlCommand(sql, c).ExecuteNonQuery()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheSettingsMenusAskForTheirCategoryAndTheVendorMediaMenuOpens()
+        ' The list the menu asks for (its search group); the menus read their settings from a database of their own.
+        Dim cs As String = New SqlConnectionStringBuilder(ConfigurationManager.ConnectionStrings("LocalSqlServer").ConnectionString) With {.InitialCatalog = "CairsClientMenuResourceTest"}.ConnectionString
+        Dim master As String = New SqlConnectionStringBuilder(cs) With {.InitialCatalog = "master"}.ConnectionString
+        Try
+            Execute(master, "DROP DATABASE [CairsClientMenuResourceTest]")
+        Catch ex As SqlException
+            ' Not left over from an earlier run.
+        End Try
+        Execute(master, "CREATE DATABASE [CairsClientMenuResourceTest]")
+        Execute(cs, "CREATE TABLE SystemSettings (GUID uniqueidentifier PRIMARY KEY, Setting_Name nvarchar(128), Setting_Value nvarchar(255), Category nvarchar(128), " &
+                    "System_Setting_Description nvarchar(2000), Data_Type int, Min_Number_Value int, Max_Number_Value int)")
+        CAIRS.UICore.CoreSettingsManager.Initialize()
+        Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = cs
+        Dim useWebService As Boolean = Unique.Base.Gateway.Settings.UseWebService
+        Unique.Base.Gateway.Settings.UseWebService = False
+        CAIRS.DisplayMessage.SuppressMessages = True
+        Try
+            For Each expected In {New With {.Form = GetType(CAIRS.FrmBillingSettingsMenu), .Category = "Billing"}, New With {.Form = GetType(CAIRS.FrmCallRecordSettingsMenu), .Category = "Call Records"},
+                                  New With {.Form = GetType(CAIRS.Frm_SettingsEmailSettingsGenMenu), .Category = "EMail"}}
+                Using frm As CAIRS.CAIRSMenuForm = Create(expected.Form)
+                    frm.LoadData()
+                    Dim grid As CAIRS.GridControl = GetType(CAIRS.CAIRSMenuListForm).GetProperty("grdPickList", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm)
+                    Dim item As Unique.Utilities.Search.Item = DirectCast(grid.OriginalModelState.HashTable("SearchController_SearchGroup"), Unique.Utilities.Search.Group).Items.Single()
+                    Assert.Equal({"Category", expected.Category, "String"}, {item.FieldName, CStr(item.ParameterValue), item.ParameterDataType.ToString()})
+                End Using
+            Next
+            Using frm As CAIRS.CAIRSMenuForm = Create(GetType(CAIRS.FrmVendorMediaGroupListMenu))
+                Assert.IsType(Of CAIRS.FrmVendorMediaGroupListMenu)(frm)
+            End Using
+        Finally
+            CAIRS.DisplayMessage.SuppressMessages = False
+            Unique.Base.Gateway.Settings.UseWebService = useWebService
+            Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = Nothing
+        End Try
+    End Sub
+
+End Class
