@@ -21,11 +21,14 @@ Public Class MenuFormResourceTests
                 Assert.Equal(2, list.Images.Count)
             End Using
         Next
-        ' These two reach the server or the navigation bar (WPF) as they open: their designer's streams are read as it reads them.
-        For Each stream In {New With {.Form = GetType(CAIRS.FrmImportCoreData), .Name = "ImageList1.ImageStream"}, New With {.Form = GetType(CAIRS.Frm_SettingsSecurityMonitor), .Name = "ImageList.ImageStream"}}
+        ' These reach the server or the navigation bar (WPF) as they open, or open inside the order screen: their designer's streams are read as it reads them.
+        For Each stream In {New With {.Form = GetType(CAIRS.FrmImportCoreData), .Name = "ImageList1.ImageStream", .Count = 1}, New With {.Form = GetType(CAIRS.Frm_SettingsSecurityMonitor), .Name = "ImageList.ImageStream", .Count = 1},
+                            New With {.Form = GetType(CAIRS.ctlWorkOrderInfo), .Name = "ilBtnPics.ImageStream", .Count = 1}, New With {.Form = GetType(CAIRS.FrmImportSetDevices), .Name = "ImageList1.ImageStream", .Count = 1},
+                            New With {.Form = GetType(CAIRS.WorkCenterFieldControl), .Name = "lstFlowPics.ImageStream", .Count = 2}, New With {.Form = GetType(CAIRS.frm_WorkOrderDetail), .Name = "ilWorkOrder.ImageStream", .Count = 3},
+                            New With {.Form = GetType(CAIRS.frm_WorkOrderDetail), .Name = "ImageList1.ImageStream", .Count = 3}}
             Using list As New ImageList
                 list.ImageStream = CType(New Global.System.ComponentModel.ComponentResourceManager(stream.Form).GetObject(stream.Name), ImageListStreamer)
-                Assert.Equal(1, list.Images.Count)
+                Assert.Equal(stream.Count, list.Images.Count)
             End Using
         Next
         For Each formType In {GetType(CAIRS.FrmCALTETIXDeviceMenu), GetType(CAIRS.FrmDSNMenu), GetType(CAIRS.FrmFeatureKeyTemplateList),
