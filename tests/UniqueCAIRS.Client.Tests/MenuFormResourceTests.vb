@@ -1,4 +1,3 @@
-Imports System.Configuration
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 
@@ -46,42 +45,54 @@ Public Class MenuFormResourceTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub TheSettingsMenusAskForTheirCategoryAndTheVendorMediaMenuOpens()
-        ' The list the menu asks for (its search group); the menus read their settings from a database of their own.
-        Dim cs As String = New SqlConnectionStringBuilder(ConfigurationManager.ConnectionStrings("LocalSqlServer").ConnectionString) With {.InitialCatalog = "CairsClientMenuResourceTest"}.ConnectionString
-        Dim master As String = New SqlConnectionStringBuilder(cs) With {.InitialCatalog = "master"}.ConnectionString
-        Try
-            Execute(master, "DROP DATABASE [CairsClientMenuResourceTest]")
-        Catch ex As SqlException
-            ' Not left over from an earlier run.
-        End Try
-        Execute(master, "CREATE DATABASE [CairsClientMenuResourceTest]")
-        Execute(cs, "CREATE TABLE SystemSettings (GUID uniqueidentifier PRIMARY KEY, Setting_Name nvarchar(128), Setting_Value nvarchar(255), Category nvarchar(128), " &
-                    "System_Setting_Description nvarchar(2000), Data_Type int, Min_Number_Value int, Max_Number_Value int)")
-        CAIRS.UICore.CoreSettingsManager.Initialize()
-        Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = cs
-        Dim useWebService As Boolean = Unique.Base.Gateway.Settings.UseWebService
-        Unique.Base.Gateway.Settings.UseWebService = False
-        CAIRS.DisplayMessage.SuppressMessages = True
-        Try
-            For Each expected In {New With {.Form = GetType(CAIRS.FrmBillingSettingsMenu), .Category = "Billing"}, New With {.Form = GetType(CAIRS.FrmCallRecordSettingsMenu), .Category = "Call Records"},
-                                  New With {.Form = GetType(CAIRS.Frm_SettingsEmailSettingsGenMenu), .Category = "EMail"}}
-                Using frm As CAIRS.CAIRSMenuForm = Create(expected.Form)
+    ''' <summary>
+    ''' Runs in an application domain of its own: the facade's SOAP client turns the domain's configuration to the
+    ''' machine's under Mono, which the start's test (StartupManagerTests) must not meet.
+    ''' </summary>
+    Public Class SettingsMenus
+        Inherits MarshalByRefObject
+
+        ''' <summary>Each menu's list filter (field=value type), after it loaded its list on this database.</summary>
+        Public Function Filters(cs As String) As String()
+            CAIRS.UICore.CoreSettingsManager.Initialize()
+            Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = cs
+            Unique.Base.Gateway.Settings.UseWebService = False
+            CAIRS.DisplayMessage.SuppressMessages = True
+            Dim found As New List(Of String)
+            For Each formType In {GetType(CAIRS.FrmBillingSettingsMenu), GetType(CAIRS.FrmCallRecordSettingsMenu), GetType(CAIRS.Frm_SettingsEmailSettingsGenMenu)}
+                Using frm As CAIRS.CAIRSMenuForm = Create(formType)
                     frm.LoadData()
                     Dim grid As CAIRS.GridControl = GetType(CAIRS.CAIRSMenuListForm).GetProperty("grdPickList", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm)
                     Dim item As Unique.Utilities.Search.Item = DirectCast(grid.OriginalModelState.HashTable("SearchController_SearchGroup"), Unique.Utilities.Search.Group).Items.Single()
-                    Assert.Equal({"Category", expected.Category, "String"}, {item.FieldName, CStr(item.ParameterValue), item.ParameterDataType.ToString()})
+                    found.Add(item.FieldName & "=" & CStr(item.ParameterValue) & " " & item.ParameterDataType.ToString())
                 End Using
             Next
-            Using frm As CAIRS.CAIRSMenuForm = Create(GetType(CAIRS.FrmVendorMediaGroupListMenu))
-                Assert.IsType(Of CAIRS.FrmVendorMediaGroupListMenu)(frm)
-            End Using
-        Finally
-            CAIRS.DisplayMessage.SuppressMessages = False
-            Unique.Base.Gateway.Settings.UseWebService = useWebService
-            Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = Nothing
+            Return found.ToArray()
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub TheSettingsMenusAskForTheirCategoryAndTheVendorMediaMenuOpens()
+        ' The menus read their settings from a database of their own (the stand-in's address as the other tests write it).
+        Const server As String = "Server=127.0.0.1,1433;User ID=sa;Password=StandIn_1;Encrypt=false"
+        Try
+            Execute(server & ";Database=master", "DROP DATABASE [CairsClientMenuResourceTest]")
+        Catch ex As SqlException
+            ' Not left over from an earlier run.
         End Try
+        Execute(server & ";Database=master", "CREATE DATABASE [CairsClientMenuResourceTest]")
+        Execute(server & ";Database=CairsClientMenuResourceTest", "CREATE TABLE SystemSettings (GUID uniqueidentifier PRIMARY KEY, Setting_Name nvarchar(128), Setting_Value nvarchar(255), " &
+                "Category nvarchar(128), System_Setting_Description nvarchar(2000), Data_Type int, Min_Number_Value int, Max_Number_Value int)")
+        Dim domain As AppDomain = AppDomain.CreateDomain("Settings menus", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            Dim menus = DirectCast(domain.CreateInstanceAndUnwrap(GetType(SettingsMenus).Assembly.FullName, GetType(SettingsMenus).FullName), SettingsMenus)
+            Assert.Equal({"Category=Billing String", "Category=Call Records String", "Category=EMail String"}, menus.Filters(server & ";Database=CairsClientMenuResourceTest"))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+        Using frm As CAIRS.CAIRSMenuForm = Create(GetType(CAIRS.FrmVendorMediaGroupListMenu))
+            Assert.IsType(Of CAIRS.FrmVendorMediaGroupListMenu)(frm)
+        End Using
     End Sub
 
 End Class
