@@ -36,14 +36,14 @@ Public Class FrmCallRecordSettingsMenu
     End Function
 
     ''' <summary>
-    ''' Both the GUID and Name cells must hold values, because CStr on DBNull throws.
+    ''' Both the Name and Category cells must hold values, because CStr on DBNull throws.
     ''' </summary>
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         Dim GenericEdit As New Frm_SettingsSystemSettingsDetailsGenMenu(AddressOf Me.CallBack, Me.DisplayOptionForForm)
         Dim rsData As New Common.Schema.SystemSettings
-        Dim groupGuid As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.GUID)).Value))
         Dim name As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Setting_Name)).Value))
-        GenericEdit.ShowForm(groupGuid, name)
+        Dim category As String = (CStr(row.Cells(rsData.Fn(SystemSettings.Fields.Category)).Value))
+        GenericEdit.ShowForm(name, category)
     End Sub
 
     ''' <summary>
@@ -55,7 +55,7 @@ Public Class FrmCallRecordSettingsMenu
         'need to filter out for my type of field
         Dim searchItem As New List(Of Utilities.Search.Item)
         Dim rsData As New Common.Schema.SystemSettings
-        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "Call Records"))
+        searchItem.Add(New Utilities.Search.Item(rsData.Fn(Common.Schema.SystemSettings.Fields.Category), "=", "Call Records", DbType.String))
         Dim searchGrp As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND, searchItem)
         m_ModelState.HashTable.Add("SearchController_SearchGroup", searchGrp)
         grdPickList.InitControl(m_ModelState, False, True, True)
