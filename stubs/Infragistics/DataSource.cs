@@ -44,7 +44,10 @@ namespace Infragistics.Win.UltraWinDataSource
         public event RowAddedEventHandler RowAdded;
         public event RowDeletingEventHandler RowDeleting;
         public event RowDeletedEventHandler RowDeleted;
+        /// <summary>A column was added to the root band (a bound grid shows it as a column of its own).</summary>
+        internal event Action<UltraDataColumn> RootColumnAdded;
 
+        internal void OnRootColumnAdded(UltraDataColumn c) { RootColumnAdded?.Invoke(c); }
         internal void OnInitializeRowsCollection(UltraDataRowsCollection r) { InitializeRowsCollection?.Invoke(this, new InitializeRowsCollectionEventArgs(r)); }
         internal void OnInitializeDataRow(UltraDataRow r) { InitializeDataRow?.Invoke(this, new InitializeDataRowEventArgs(r)); }
         internal CellDataRequestedEventArgs OnCellDataRequested(UltraDataRow r, UltraDataColumn c)
@@ -158,6 +161,7 @@ namespace Infragistics.Win.UltraWinDataSource
             if (Exists(column.Key)) throw new ArgumentException("A column with the key " + column.Key + " already exists.");
             column.ParentCollection = this;
             items.Add(column);
+            if (Band.ParentBand == null) Band.DataSource?.OnRootColumnAdded(column);
         }
         private UltraDataColumn Find(string key) { return items.Find(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase)); }
     }

@@ -249,8 +249,10 @@ namespace Infragistics.Win.UltraWinGrid
         public int Width
         {
             get { return GridColumn != null ? GridColumn.Width : Math.Max(width, 0); }
-            set { width = value; if (GridColumn != null && value > 0) GridColumn.Width = value; }
+            set { width = value; if (GridColumn != null && value > 0) { SettingWidth = true; try { GridColumn.Width = value; } finally { SettingWidth = false; } } }
         }
+        /// <summary>While code sets the width (no user resize: AfterRowLayoutItemResized is not raised).</summary>
+        internal bool SettingWidth { get; private set; }
 
         public int MinWidth { get; set; }
         public int MaxWidth { get; set; }

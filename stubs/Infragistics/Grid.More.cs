@@ -473,7 +473,7 @@ namespace Infragistics.Win.UltraWinGrid
             };
             view.ColumnWidthChanged += (s, e) =>
             {
-                if (binding || !(e.Column.Tag is UltraGridColumn column)) return;
+                if (binding || !(e.Column.Tag is UltraGridColumn column) || column.SettingWidth) return;
                 AfterRowLayoutItemResized?.Invoke(this, new AfterRowLayoutItemResizedEventArgs(column));
             };
             view.ColumnHeaderMouseClick += (s, e) =>

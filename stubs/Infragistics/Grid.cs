@@ -159,6 +159,8 @@ namespace Infragistics.Win.UltraWinGrid
         /// </summary>
         public void SetDataBinding(object dataSource, string dataMember)
         {
+            if (this.dataSource is UltraWinDataSource.UltraDataSource oldSource) oldSource.RootColumnAdded -= DataSource_RootColumnAdded;
+            if (dataSource is UltraWinDataSource.UltraDataSource newSource) newSource.RootColumnAdded += DataSource_RootColumnAdded;
             this.dataSource = dataSource;
             this.dataMember = dataMember ?? string.Empty;
             binding = true;
@@ -180,6 +182,17 @@ namespace Infragistics.Win.UltraWinGrid
         public void SetDataBinding(object dataSource, string dataMember, bool hideNewColumns)
         {
             SetDataBinding(dataSource, dataMember);
+        }
+
+        /// <summary>A column added to the bound data source's root band after binding gets its bound column in band 0.</summary>
+        private void DataSource_RootColumnAdded(UltraWinDataSource.UltraDataColumn column)
+        {
+            if (grid.Columns.Cast<DataGridViewColumn>().Any(c => string.Equals(c.DataPropertyName, column.Key, StringComparison.OrdinalIgnoreCase))) return;
+            var gridColumn = new DataGridViewTextBoxColumn { Name = column.Key, DataPropertyName = column.Key, HeaderText = column.Key };
+            binding = true;
+            try { grid.Columns.Add(gridColumn); }
+            finally { binding = false; }
+            displayLayout.Bands.EnsureBand0().Columns.Find(column.Key, true).Attach(gridColumn);
         }
 
         private void OnBound(bool raiseLayout)

@@ -188,8 +188,11 @@ Namespace ControlUtilities.GridTreeController
         End Sub
 
         ''' <summary>
-        ''' Builds the top band's list ModelState (its list action, the parent record's GUID and the
-        ''' criteria) and sets the band up on the data source.
+        ''' Loads the first data of every band of the tree in one batch (Maintenance.PerformMultipleActions:
+        ''' the top band's list with the parent record's GUID and the criteria first, then each child
+        ''' band's list with its fixed keys), through the client facade or the custom load, and sets
+        ''' each band up on the data source with its list's ModelState (which then holds its DataSet).
+        ''' A custom load may replace the top band's model and add child bands with their models.
         ''' </summary>
         Private Sub LoadData_Begin(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), ByVal searchGuid As Guid)
             If customParameters Is Nothing Then customParameters = New List(Of Unique.Utilities.UniqueModelStateItem)
@@ -197,23 +200,48 @@ Namespace ControlUtilities.GridTreeController
             RaiseEvent LoadData_BeforeDataLoaded(Me, before)
 
             m_primaryRecordSearchGuid = searchGuid
-            Dim model As New Unique.Utilities.ModelState(PrimaryBand.Actions.ListActionKey)
-            If searchGuid <> Guid.Empty Then model.HashTable("GUID") = searchGuid
-            For Each item In customParameters
-                If String.IsNullOrEmpty(item.ColumnName) Then model.HashTable(item.KeyInModelState) = item.ValueInModelState
-            Next
             PrimaryBand.ParentRowSearchColumns = customParameters
+            Dim modelMain As New Unique.Utilities.ModelState("Maintenance.PerformMultipleActions")
+            For Each band As ZenleMexBand In PrimaryBand.GetAllChildBands()
+                Dim model As New Unique.Utilities.ModelState(band.Actions.ListActionKey)
+                band.TransferChildSearchKeysToModel(model, Nothing)
+                If band Is PrimaryBand AndAlso searchGuid <> Guid.Empty Then model.HashTable("GUID") = searchGuid
+                If UseLoadOnDemand Then model.HashTable("LoadOnDemand_Request") = String.Empty
+                modelMain.ModelList.Add(model)
+            Next
 
-            m_myAsyncLoad = New LoadDataInitializerClass With {.ModelMain = model, .LstBands = PrimaryBand.GetAllChildBands(), .CustomParameters = customParameters}
+            m_myAsyncLoad = New LoadDataInitializerClass With {.ModelMain = modelMain, .CustomParameters = customParameters}
             m_dataInitialized = False
-            PrimaryBand.Initialize(m_UltraData.Band, model, True)
+            If m_customLoadDelegate Is Nothing Then
+                WinController.TransferControlNoUI(modelMain)
+            Else
+                m_customLoadDelegate.Invoke(modelMain)
+            End If
+
+            m_myAsyncLoad.LstBands = PrimaryBand.GetAllChildBands()
+            For i As Integer = 0 To m_myAsyncLoad.LstBands.Count - 1
+                Dim band As ZenleMexBand = m_myAsyncLoad.LstBands(i)
+                Dim model As Unique.Utilities.ModelState = DirectCast(modelMain.ModelList(i), Unique.Utilities.ModelState)
+                If model.Exception IsNot Nothing Then Throw model.Exception
+                If band Is PrimaryBand Then
+                    band.Initialize(m_UltraData.Band, model, True)
+                Else
+                    Dim parentData As UltraDataBand = band.ParentBand.RelatedUltraDataBand
+                    band.Initialize(If(parentData.ChildBands.Exists(band.Key), parentData.ChildBands(band.Key), parentData.ChildBands.Add(band.Key)), model, True)
+                End If
+            Next
         End Sub
 
-        ''' <summary>Binds the data source and starts the top band's search, which loads its first rows.</summary>
+        ''' <summary>
+        ''' Binds the data source (the top band's rows are made from its loaded DataSet as the grid
+        ''' binds; rows past them load block by block as the grid asks) and gives each band its columns.
+        ''' </summary>
         Private Sub LoadData_Complete(ByVal loadedAsync As Boolean)
             InitializeDataSource()
+            For Each band As ZenleMexBand In m_myAsyncLoad.LstBands
+                band.BindBandToTheGrid()
+            Next
             m_dataInitialized = True
-            Search(PrimaryBand, PrimaryBand.SearchText, True)
             m_myAsyncLoad = Nothing
             Dim e As New DataLoadedEventArgs(loadedAsync)
             RaiseEvent DataLoaded(Me, e)
