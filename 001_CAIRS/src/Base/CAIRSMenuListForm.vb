@@ -97,7 +97,7 @@ Public Class CAIRSMenuListForm
         Public Sub New()
         End Sub
 
-        ''' <summary>The list, new, open, update and delete actions are the kind's basic actions.</summary>
+        ''' <summary>The list, new, open, update and delete actions are the kind's basic actions, and the summary list its IActionSummaryList key.</summary>
         Public Sub New(ByVal basicActions As IActionBasic)
             m_basicActions = basicActions
             If basicActions Is Nothing Then Exit Sub
@@ -108,6 +108,8 @@ Public Class CAIRSMenuListForm
                 .SelectRecord = New MenuActions.ActionItem(basicActions.SelectKey, EnableForRecordState.SelectedRow)
                 .Update = New MenuActions.ActionItem(basicActions.UpdateKey)
                 .Delete = New MenuActions.ActionItem(basicActions.DeleteKey, EnableForRecordState.SelectedRow)
+                Dim summaryActions As IActionSummaryList = TryCast(basicActions, IActionSummaryList)
+                If summaryActions IsNot Nothing Then .SummaryList = New MenuActions.ActionItem(summaryActions.ListSummaryKey)
             End With
         End Sub
 
