@@ -48,6 +48,10 @@ namespace Infragistics.Win.UltraWinDataSource
         internal event Action<UltraDataColumn> RootColumnAdded;
 
         internal void OnRootColumnAdded(UltraDataColumn c) { RootColumnAdded?.Invoke(c); }
+        /// <summary>A child band was added, or a column to a child band (a bound grid shows the band in its layout).</summary>
+        internal event Action<UltraDataBand> ChildBandChanged;
+
+        internal void OnChildBandChanged(UltraDataBand b) { ChildBandChanged?.Invoke(b); }
         internal void OnInitializeRowsCollection(UltraDataRowsCollection r) { InitializeRowsCollection?.Invoke(this, new InitializeRowsCollectionEventArgs(r)); }
         internal void OnInitializeDataRow(UltraDataRow r) { InitializeDataRow?.Invoke(this, new InitializeDataRowEventArgs(r)); }
         internal CellDataRequestedEventArgs OnCellDataRequested(UltraDataRow r, UltraDataColumn c)
@@ -118,6 +122,7 @@ namespace Infragistics.Win.UltraWinDataSource
             if (Exists(key)) throw new ArgumentException("A band with the key " + key + " already exists.");
             var band = new UltraDataBand(key, owner.DataSource, owner);
             items.Add(band);
+            owner.DataSource?.OnChildBandChanged(band);
             return band;
         }
         internal int IndexOf(UltraDataBand band) { return items.IndexOf(band); }
@@ -162,6 +167,7 @@ namespace Infragistics.Win.UltraWinDataSource
             column.ParentCollection = this;
             items.Add(column);
             if (Band.ParentBand == null) Band.DataSource?.OnRootColumnAdded(column);
+            else Band.DataSource?.OnChildBandChanged(Band);
         }
         private UltraDataColumn Find(string key) { return items.Find(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase)); }
     }

@@ -160,7 +160,9 @@ namespace Infragistics.Win.UltraWinGrid
         public void SetDataBinding(object dataSource, string dataMember)
         {
             if (this.dataSource is UltraWinDataSource.UltraDataSource oldSource) oldSource.RootColumnAdded -= DataSource_RootColumnAdded;
+            if (this.dataSource is UltraWinDataSource.UltraDataSource oldBands) oldBands.ChildBandChanged -= DataSource_ChildBandChanged;
             if (dataSource is UltraWinDataSource.UltraDataSource newSource) newSource.RootColumnAdded += DataSource_RootColumnAdded;
+            if (dataSource is UltraWinDataSource.UltraDataSource newBands) { newBands.ChildBandChanged += DataSource_ChildBandChanged; AddChildBands(newBands.Band); }
             this.dataSource = dataSource;
             this.dataMember = dataMember ?? string.Empty;
             binding = true;
@@ -193,6 +195,27 @@ namespace Infragistics.Win.UltraWinGrid
             try { grid.Columns.Add(gridColumn); }
             finally { binding = false; }
             displayLayout.Bands.EnsureBand0().Columns.Find(column.Key, true).Attach(gridColumn);
+        }
+
+        /// <summary>
+        /// A child band of the bound data source gets its band in the layout (its parent's band as parent, a column
+        /// for each of its columns, in their order), as the real grid lists every band of the data; the DataGridView
+        /// shows band 0's rows only.
+        /// </summary>
+        private void DataSource_ChildBandChanged(UltraWinDataSource.UltraDataBand dataBand) { LayoutBandOf(dataBand); }
+
+        private UltraGridBand LayoutBandOf(UltraWinDataSource.UltraDataBand dataBand)
+        {
+            if (dataBand.ParentBand == null) return displayLayout.Bands.EnsureBand0();
+            UltraGridBand parent = LayoutBandOf(dataBand.ParentBand);
+            UltraGridBand band = displayLayout.Bands.Exists(dataBand.Key) ? displayLayout.Bands[dataBand.Key] : displayLayout.Bands.Add(new UltraGridBand(dataBand.Key, parent.Index));
+            foreach (UltraWinDataSource.UltraDataColumn column in dataBand.Columns) band.Columns.Find(column.Key, true);
+            return band;
+        }
+
+        private void AddChildBands(UltraWinDataSource.UltraDataBand dataBand)
+        {
+            foreach (UltraWinDataSource.UltraDataBand child in dataBand.ChildBands) { LayoutBandOf(child); AddChildBands(child); }
         }
 
         private void OnBound(bool raiseLayout)
