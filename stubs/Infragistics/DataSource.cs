@@ -300,12 +300,10 @@ namespace Infragistics.Win.UltraWinDataSource
                 items.RemoveAt(items.Count - 1);
             }
             var source = Band.DataSource;
-            while (items.Count < count)
-            {
-                var row = new UltraDataRow(this);
-                items.Add(row);
-                source.OnInitializeDataRow(row);
-            }
+            // Every row is made before InitializeDataRow is raised for the new ones, so a handler sees the whole collection.
+            int first = items.Count;
+            while (items.Count < count) items.Add(new UltraDataRow(this));
+            for (int i = first; i < count && i < items.Count; i++) source.OnInitializeDataRow(items[i]);
             if (notifyListReset) NotifyListReset();
         }
 

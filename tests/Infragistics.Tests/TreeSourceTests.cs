@@ -6,7 +6,7 @@ using Xunit;
 namespace Infragistics.Tests
 {
     [Collection("WinForms")]
-    public class ChildBandLayoutTests
+    public class TreeSourceTests
     {
         [Fact]
         public void AGridBoundToAHierarchicalSource_ListsItsChildBandsWithTheirColumns()
@@ -30,6 +30,19 @@ namespace Infragistics.Tests
                 Assert.Equal(new[] { "Name", "Cost" }, new[] { bands["Detail"].Columns[0].Key, bands["Detail"].Columns[1].Key });
                 Assert.Same(bands["Detail"], bands["Parts"].ParentBand);
             }
+        }
+
+        [Fact]
+        public void InitializeDataRow_SeesEveryRowThatSetCountMade()
+        {
+            UltraDataSource source = new UltraDataSource();
+            source.Band.Columns.Add("Name", typeof(string));
+            var seen = new System.Collections.Generic.List<int>();
+            source.InitializeDataRow += (s, e) => seen.Add(e.Row.ParentCollection.Count);
+
+            source.Rows.SetCount(3);
+
+            Assert.Equal(new[] { 3, 3, 3 }, seen);
         }
     }
 }
