@@ -44,7 +44,14 @@ namespace Infragistics.Win.UltraWinDataSource
         public event RowAddedEventHandler RowAdded;
         public event RowDeletingEventHandler RowDeleting;
         public event RowDeletedEventHandler RowDeleted;
+        /// <summary>A column was added to the root band (a bound grid shows it as a column of its own).</summary>
+        internal event Action<UltraDataColumn> RootColumnAdded;
 
+        internal void OnRootColumnAdded(UltraDataColumn c) { RootColumnAdded?.Invoke(c); }
+        /// <summary>A child band was added, or a column to a child band (a bound grid shows the band in its layout).</summary>
+        internal event Action<UltraDataBand> ChildBandChanged;
+
+        internal void OnChildBandChanged(UltraDataBand b) { ChildBandChanged?.Invoke(b); }
         internal void OnInitializeRowsCollection(UltraDataRowsCollection r) { InitializeRowsCollection?.Invoke(this, new InitializeRowsCollectionEventArgs(r)); }
         internal void OnInitializeDataRow(UltraDataRow r) { InitializeDataRow?.Invoke(this, new InitializeDataRowEventArgs(r)); }
         internal CellDataRequestedEventArgs OnCellDataRequested(UltraDataRow r, UltraDataColumn c)
@@ -115,6 +122,7 @@ namespace Infragistics.Win.UltraWinDataSource
             if (Exists(key)) throw new ArgumentException("A band with the key " + key + " already exists.");
             var band = new UltraDataBand(key, owner.DataSource, owner);
             items.Add(band);
+            owner.DataSource?.OnChildBandChanged(band);
             return band;
         }
         internal int IndexOf(UltraDataBand band) { return items.IndexOf(band); }
@@ -158,6 +166,8 @@ namespace Infragistics.Win.UltraWinDataSource
             if (Exists(column.Key)) throw new ArgumentException("A column with the key " + column.Key + " already exists.");
             column.ParentCollection = this;
             items.Add(column);
+            if (Band.ParentBand == null) Band.DataSource?.OnRootColumnAdded(column);
+            else Band.DataSource?.OnChildBandChanged(Band);
         }
         private UltraDataColumn Find(string key) { return items.Find(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase)); }
     }
@@ -290,12 +300,10 @@ namespace Infragistics.Win.UltraWinDataSource
                 items.RemoveAt(items.Count - 1);
             }
             var source = Band.DataSource;
-            while (items.Count < count)
-            {
-                var row = new UltraDataRow(this);
-                items.Add(row);
-                source.OnInitializeDataRow(row);
-            }
+            // Every row is made before InitializeDataRow is raised for the new ones, so a handler sees the whole collection.
+            int first = items.Count;
+            while (items.Count < count) items.Add(new UltraDataRow(this));
+            for (int i = first; i < count && i < items.Count; i++) source.OnInitializeDataRow(items[i]);
             if (notifyListReset) NotifyListReset();
         }
 
