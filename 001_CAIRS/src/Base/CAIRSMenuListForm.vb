@@ -415,10 +415,17 @@ Public Class CAIRSMenuListForm
         Return grid.ActiveRow
     End Function
 
+    ''' <summary>The table of the list's rows (the grid's primary table).</summary>
+    Protected Overridable ReadOnly Property ListPrimaryDataTable As DataTable
+        Get
+            Return grdPickList.GridPrimaryDataTable
+        End Get
+    End Property
+
     ''' <summary>The name of the field with the record's key (the first GUID column of the list).</summary>
     Protected Overridable ReadOnly Property PrimaryKeyFieldName As String
         Get
-            Dim table As DataTable = grdPickList.GridPrimaryDataTable
+            Dim table As DataTable = ListPrimaryDataTable
             If table Is Nothing Then Return String.Empty
             If table.PrimaryKey.Length = 1 Then Return table.PrimaryKey(0).ColumnName
             Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))

@@ -275,10 +275,31 @@ Public Class CAIRSMenuTreeForm
         DeleteSelectedRecord_ByRow(row)
     End Sub
 
+    ''' <summary>Deletes the row's record through the list's delete by key value (its GUID, or the key a menu names when it is no GUID).</summary>
     Protected Overridable Sub DeleteSelectedRecord_ByRow(ByVal rowToDelete As UltraGridRow)
-        Dim recordGuid As Guid = SelectedGuidInRow(rowToDelete)
-        If recordGuid = Guid.Empty Then Exit Sub
-        ExecuteDeleteRecord(recordGuid, Me, True)
+        Dim recordValue As Object = SelectedPrimaryKeyValueInRow(rowToDelete)
+        If recordValue Is Nothing OrElse recordValue Is DBNull.Value OrElse Guid.Empty.Equals(recordValue) Then Exit Sub
+        ExecuteDeleteRecord(recordValue, Me, True)
+    End Sub
+
+    ''' <summary>The tree's rows: the top band's table (the report's when a global report is shown).</summary>
+    Protected Overrides ReadOnly Property ListPrimaryDataTable As DataTable
+        Get
+            Dim tree As UniqueGridTreeController = If(m_treeGlobalReport, m_treeController)
+            Return tree?.PrimaryBand?.PrimaryDataTable
+        End Get
+    End Property
+
+    ''' <summary>Opens the row's record: by its GUID, else by its key value under PrimaryKeyRelatedModelStateKey.</summary>
+    Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As UltraGridRow)
+        If PrimaryKeyIsGuid Then
+            MyBase.EditSelectedRecord_CreateAndShowEditForm(row)
+            Exit Sub
+        End If
+        Dim recordValue As Object = SelectedPrimaryKeyValueInRow(row)
+        If recordValue Is Nothing OrElse recordValue Is DBNull.Value Then Exit Sub
+        Dim frm As FrmGenericEditMain = CreateNewEditForm()
+        If frm IsNot Nothing Then frm.ShowForm(recordValue, PrimaryKeyRelatedModelStateKey)
     End Sub
 
     ''' <summary>After an edit window saved, the tree reloads its rows.</summary>
