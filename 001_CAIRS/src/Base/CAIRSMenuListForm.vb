@@ -422,12 +422,12 @@ Public Class CAIRSMenuListForm
         End Get
     End Property
 
-    ''' <summary>The name of the field with the record's key (the first GUID column of the list).</summary>
+    ''' <summary>The name of the field with the record's key: the table's key column (a GUID one for GUID keys), else the first GUID column of the list.</summary>
     Protected Overridable ReadOnly Property PrimaryKeyFieldName As String
         Get
             Dim table As DataTable = ListPrimaryDataTable
             If table Is Nothing Then Return String.Empty
-            If table.PrimaryKey.Length = 1 Then Return table.PrimaryKey(0).ColumnName
+            If table.PrimaryKey.Length = 1 AndAlso (Not PrimaryKeyIsGuid OrElse table.PrimaryKey(0).DataType Is GetType(Guid)) Then Return table.PrimaryKey(0).ColumnName
             Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))
             Return If(col Is Nothing, String.Empty, col.ColumnName)
         End Get
