@@ -284,7 +284,7 @@ namespace Infragistics.Win.UltraWinDataSource
 
         public void SetCount(int count) { SetCount(count, false); }
 
-        /// <summary>Adds rows (values asked for on demand) or drops rows from the end; no add/delete events.</summary>
+        /// <summary>Adds rows (values asked for on demand; InitializeDataRow for each once all are added) or drops rows from the end; no add/delete events.</summary>
         public void SetCount(int count, bool notifyListReset)
         {
             if (count < 0) throw new ArgumentOutOfRangeException(nameof(count));
@@ -294,12 +294,10 @@ namespace Infragistics.Win.UltraWinDataSource
                 items.RemoveAt(items.Count - 1);
             }
             var source = Band.DataSource;
-            while (items.Count < count)
-            {
-                var row = new UltraDataRow(this);
-                items.Add(row);
-                source.OnInitializeDataRow(row);
-            }
+            int first = items.Count;
+            while (items.Count < count) items.Add(new UltraDataRow(this));
+            // InitializeDataRow comes once the collection has its count (a handler may fill all its rows at once).
+            for (int i = first; i < count && i < items.Count; i++) source.OnInitializeDataRow(items[i]);
             if (notifyListReset) NotifyListReset();
         }
 
