@@ -473,7 +473,8 @@ namespace Infragistics.Win.UltraWinGrid
             };
             view.ColumnWidthChanged += (s, e) =>
             {
-                if (binding || !(e.Column.Tag is UltraGridColumn column) || column.SettingWidth) return;
+                // Only a user's resize (a drag of the header divider) raises it, not a width the grid or code sets.
+                if (binding || !(e.Column.Tag is UltraGridColumn column) || column.SettingWidth || Control.MouseButtons == MouseButtons.None) return;
                 AfterRowLayoutItemResized?.Invoke(this, new AfterRowLayoutItemResizedEventArgs(column));
             };
             view.ColumnHeaderMouseClick += (s, e) =>
