@@ -290,7 +290,7 @@ namespace Infragistics.Win.UltraWinDataSource
 
         public void SetCount(int count) { SetCount(count, false); }
 
-        /// <summary>Adds rows (values asked for on demand) or drops rows from the end; no add/delete events.</summary>
+        /// <summary>Adds rows (values asked for on demand; InitializeDataRow for each once all are added) or drops rows from the end; no add/delete events.</summary>
         public void SetCount(int count, bool notifyListReset)
         {
             if (count < 0) throw new ArgumentOutOfRangeException(nameof(count));
