@@ -40,7 +40,6 @@ Public Class CAIRSMainFormBase
             subForm.MdiParent = Me
             subForm.FormBorderStyle = FormBorderStyle.None
             subForm.ControlBox = False
-            subForm.Dock = DockStyle.Fill
             subForm.Show()
             subForm.WindowState = FormWindowState.Maximized
         Else
