@@ -415,11 +415,12 @@ Public Class CAIRSMenuListForm
         Return grid.ActiveRow
     End Function
 
-    ''' <summary>The name of the field with the record's key (the first GUID column of the list).</summary>
+    ''' <summary>The name of the field with the record's key: the list's GUID column (else its one key column, else its first GUID column).</summary>
     Protected Overridable ReadOnly Property PrimaryKeyFieldName As String
         Get
             Dim table As DataTable = grdPickList.GridPrimaryDataTable
             If table Is Nothing Then Return String.Empty
+            If table.Columns.Contains("GUID") Then Return "GUID"
             If table.PrimaryKey.Length = 1 Then Return table.PrimaryKey(0).ColumnName
             Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))
             Return If(col Is Nothing, String.Empty, col.ColumnName)
@@ -479,6 +480,14 @@ Public Class CAIRSMenuListForm
     End Sub
 
     Protected Overridable Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As UltraGridRow)
+        If Not PrimaryKeyIsGuid Then
+            ' A record keyed by another value (a level number) is loaded by that value under its field's name.
+            Dim recordValue As Object = SelectedPrimaryKeyValueInRow(row)
+            If recordValue Is Nothing OrElse recordValue Is DBNull.Value Then Exit Sub
+            Dim editForm As FrmGenericEditMain = CreateNewEditForm()
+            If editForm IsNot Nothing Then editForm.ShowForm(recordValue, PrimaryKeyFieldName)
+            Exit Sub
+        End If
         Dim recordGuid As Guid = SelectedGuidInRow(row)
         If recordGuid = Guid.Empty Then Exit Sub
         Dim frm As FrmGenericEditMain = CreateNewEditForm()
