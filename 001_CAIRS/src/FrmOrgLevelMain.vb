@@ -1,6 +1,6 @@
 Imports Unique.CAIRS
 ''' <summary>
-''' Detail form for one organization level. The record is keyed by the numeric ORG_LVL rather than a
+''' Detail form for one organization level. The record is keyed by the numeric LevelNumber rather than a
 ''' GUID.
 ''' </summary>
 Public Class FrmOrgLevelMain
@@ -40,9 +40,9 @@ Public Class FrmOrgLevelMain
         If m_frmDetails.ValueExistsInModelState("NextOrgLevel") Then
             ' Values outside 0 to 255 make this Byte conversion throw an OverflowException.
             Dim nextOrgLevel As Byte = CType(m_frmDetails.ValueInModelState("NextOrgLevel"), Byte)
-            m_frmDetails(Common.Schema.OrgLevel.Fields.ORG_LVL.ToString, False, False) = nextOrgLevel
+            m_frmDetails(Common.Schema.OrgLevel.Fields.LevelNumber.ToString, False, False) = nextOrgLevel
         Else
-            m_frmDetails(Common.Schema.OrgLevel.Fields.ORG_LVL.ToString, False, False) = m_frmDetails(Common.Schema.OrgLevel.Fields.ORG_LVL.ToString, True, False)
+            m_frmDetails(Common.Schema.OrgLevel.Fields.LevelNumber.ToString, False, False) = m_frmDetails(Common.Schema.OrgLevel.Fields.LevelNumber.ToString, True, False)
         End If
         MyBase.ShowForm_SetOtherDefaultFieldValues()
     End Sub
@@ -62,7 +62,7 @@ Public Class FrmOrgLevelMain
         '       necessarily match the physical database columns exactly.
         Dim fldValue As String
 
-        fldValue = Common.Schema.OrgLevel.Fields.ORG_LVL.ToString
+        fldValue = Common.Schema.OrgLevel.Fields.LevelNumber.ToString
 
         ' The parameter is keyed by the database column name, which the delete call reads.
         ms.HashTable(fldValue) = m_frmDetails(fldValue, True, False)

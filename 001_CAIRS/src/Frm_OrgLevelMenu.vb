@@ -32,7 +32,7 @@ Public Class Frm_OrgLevelMenu
 #End Region
 
     ''' <summary>
-    ''' The highest ORG_LVL in the grid, or 0 when the grid is empty.
+    ''' The highest LevelNumber in the grid, or 0 when the grid is empty.
     ''' </summary>
     Dim m_highLevel As Integer = 0
 
@@ -116,12 +116,12 @@ Public Class Frm_OrgLevelMenu
 
     Protected Overrides ReadOnly Property PrimaryKeyFieldName() As String
         Get
-            Return Common.Schema.OrgLevel.Fields.ORG_LVL.ToString
+            Return Common.Schema.OrgLevel.Fields.LevelNumber.ToString
         End Get
     End Property
 
     ''' <summary>
-    ''' The key is the numeric ORG_LVL, so the base form must not treat it as a Guid.
+    ''' The key is the numeric LevelNumber, so the base form must not treat it as a Guid.
     ''' </summary>
     Protected Overrides ReadOnly Property PrimaryKeyIsGuid() As Boolean
         Get
