@@ -379,10 +379,13 @@ Partial Public Class AddModifyDisplayControl
             If DisplayView IsNot Nothing AndAlso DisplayView.Table Is ds.Tables(tableIndex) Then
                 m_grid.DataSource = DisplayView
             Else
-                ' An empty table is a new record (an INSERT.BEGIN's): the control adds the row that the form fills; its required fields are checked before the save.
+                ' An empty table is a new record (an INSERT.BEGIN's): the control adds the row that the form fills, with a new
+                ' key in its GUID column (the record's key, which the insert stores); its required fields are checked before the save.
                 If ds.Tables(tableIndex).Rows.Count = 0 Then
                     ds.EnforceConstraints = False
-                    ds.Tables(tableIndex).Rows.Add(ds.Tables(tableIndex).NewRow())
+                    Dim newRow As DataRow = ds.Tables(tableIndex).NewRow()
+                    If ds.Tables(tableIndex).Columns.Contains("GUID") AndAlso ds.Tables(tableIndex).Columns("GUID").DataType Is GetType(Guid) Then newRow("GUID") = Guid.NewGuid()
+                    ds.Tables(tableIndex).Rows.Add(newRow)
                 End If
                 m_grid.DataSource = ds.Tables(tableIndex)
             End If
