@@ -535,24 +535,24 @@ Partial Public Class FrmGenericEditMain
         RaiseFormDataUpdatedEvent(Me)
     End Sub
 
-    ''' <summary>Saves the record and opens a new one in its place.</summary>
+    ''' <summary>
+    ''' Saves the record and opens a new one in its place, in this window (loaded before it returns);
+    ''' SaveThenNew_AfterNew then runs for the new record.
+    ''' </summary>
     Protected Overridable Sub SaveThenNew()
         If Not SaveAll(False) Then Exit Sub
-        Dim newForm As FrmGenericEditMain = DirectCast(Activator.CreateInstance(Me.GetType(), NewFormArguments()), FrmGenericEditMain)
-        If Not SaveThenNew_AfterNew_ResetCustomFormType(newForm, Guid.Empty) Then Exit Sub
-        If newForm.ShowForm(Guid.Empty) Then
-            SaveThenNew_AfterNew(newForm.DetailRecordGUID)
-            m_closingAfterSave = True
-            Me.Close()
-        End If
+        If Not SaveThenNew_AfterNew_ResetCustomFormType(Me, Guid.Empty) Then Exit Sub
+        Dim loadSync As Boolean = m_frmDetails.ForceLoadSync
+        m_frmDetails.ForceLoadSync = True
+        Try
+            If Not m_frmDetails.NewRecord(m_parentRecordGuid) Then Exit Sub
+        Finally
+            m_frmDetails.ForceLoadSync = loadSync
+        End Try
+        SaveThenNew_AfterNew(m_frmDetails.GuidFieldValue)
     End Sub
 
-    ''' <summary>The arguments the window's type is created with for Save and New.</summary>
-    Protected Overridable Function NewFormArguments() As Object()
-        Return New Object() {m_callBack, m_basicActions, New UltraToolbar.ToolHelper(ToolHelper.FormCaption, FormDisplayOption), m_deleteFunction}
-    End Function
-
-    ''' <summary>Lets the new window of Save and New take over settings of this one; False stops it.</summary>
+    ''' <summary>Lets the window of Save and New take over settings for the new record; False stops it.</summary>
     Protected Overridable Function SaveThenNew_AfterNew_ResetCustomFormType(ByVal frm As Form, ByVal newRecordGuid As Guid) As Boolean
         Return True
     End Function
