@@ -99,4 +99,17 @@ Public Class AddModifyDisplayControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ANewRecordsRowGetsANewKey()
+        ' An INSERT.BEGIN's DataSet has no row: the row the control adds carries the key the insert stores.
+        Dim ds As DataSet = NewRecord()
+        ds.Tables(0).Rows.Clear()
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(ds, 0, False)
+            Assert.True(amc.IsNewRecord)
+            Assert.IsType(Of Guid)(amc.CurrentFieldValue("GUID"))
+            Assert.NotEqual(Guid.Empty, amc.CurrentFieldValue("GUID"))
+        End Using
+    End Sub
+
 End Class
