@@ -424,12 +424,13 @@ Public Class CAIRSMenuListForm
         End Get
     End Property
 
-    ''' <summary>The name of the field with the record's key: the table's key column (a GUID one for GUID keys), else the first GUID column of the list.</summary>
+    ''' <summary>The name of the field with the record's key: the table's key column (a GUID one for GUID keys), else the list's GUID column, else its first GUID column.</summary>
     Protected Overridable ReadOnly Property PrimaryKeyFieldName As String
         Get
             Dim table As DataTable = ListPrimaryDataTable
             If table Is Nothing Then Return String.Empty
             If table.PrimaryKey.Length = 1 AndAlso (Not PrimaryKeyIsGuid OrElse table.PrimaryKey(0).DataType Is GetType(Guid)) Then Return table.PrimaryKey(0).ColumnName
+            If table.Columns.Contains("GUID") Then Return "GUID"
             Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))
             Return If(col Is Nothing, String.Empty, col.ColumnName)
         End Get
@@ -488,6 +489,14 @@ Public Class CAIRSMenuListForm
     End Sub
 
     Protected Overridable Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As UltraGridRow)
+        If Not PrimaryKeyIsGuid Then
+            ' A record keyed by another value (a level number) is loaded by that value under its field's name.
+            Dim recordValue As Object = SelectedPrimaryKeyValueInRow(row)
+            If recordValue Is Nothing OrElse recordValue Is DBNull.Value Then Exit Sub
+            Dim editForm As FrmGenericEditMain = CreateNewEditForm()
+            If editForm IsNot Nothing Then editForm.ShowForm(recordValue, PrimaryKeyFieldName)
+            Exit Sub
+        End If
         Dim recordGuid As Guid = SelectedGuidInRow(row)
         If recordGuid = Guid.Empty Then Exit Sub
         Dim frm As FrmGenericEditMain = CreateNewEditForm()
