@@ -508,10 +508,10 @@ namespace Infragistics.Win.UltraWinGrid
             return true;
         }
 
-        /// <summary>Commits the pending edit of the active cell and row to the data source.</summary>
+        /// <summary>Commits the pending edit of the active cell and row to the data source (a cell in edit mode that the user did not change writes nothing).</summary>
         public void UpdateData()
         {
-            grid.EndEdit();
+            if (grid.IsCurrentCellDirty) grid.EndEdit();
             CommitCurrentRow();
         }
 
