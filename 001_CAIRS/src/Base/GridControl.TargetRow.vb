@@ -10,7 +10,7 @@ Imports Unique.CoreBase.Binding.General
 Partial Public Class GridControl
 
     ''' <summary>Raised after a cell of the grid was updated.</summary>
-    Public Event AfterTargetCellUpdate(ByVal sender As Object, ByVal e As TargetCellUpdatedEventArgs)
+    Public Event AfterTargetCellUpdate(ByVal sender As Object, ByVal e As TargetCellUpdatedEventArgs) Implements IBindingTarget.AfterTargetCellUpdate
 
     Private Sub uGrid_AfterCellUpdate_RaiseTargetCellUpdate(ByVal sender As Object, ByVal e As CellEventArgs) Handles uGrid.AfterCellUpdate
         If e.Cell Is Nothing OrElse e.Cell.Row Is Nothing OrElse e.Cell.Column Is Nothing Then Return

@@ -435,12 +435,12 @@ Partial Public Class GridControl
     End Sub
 
     ''' <summary>Shows the load indicator while the grid's changes are being saved.</summary>
-    Public Sub BeforeSaveData()
+    Public Sub BeforeSaveData() Implements Unique.CoreBase.Binding.General.IBindingTarget.BeforeSaveData
         TurnOnWait()
     End Sub
 
     ''' <summary>Ends the grid's loading (or saving) state: the load indicator goes away.</summary>
-    Public Sub AfterLoadData()
+    Public Sub AfterLoadData() Implements Unique.CoreBase.Binding.General.IBindingTarget.AfterLoadData
         TurnOffWait()
     End Sub
 
