@@ -146,6 +146,7 @@ namespace Infragistics.Win.UltraWinTabControl
         private UltraTabsCollection tabs;
         private UltraTab lastSelected;
         private bool syncing;
+        private Control[] sharedControls;
         private Appearance appearance;
 
         public UltraTabControl()
@@ -216,10 +217,26 @@ namespace Infragistics.Win.UltraWinTabControl
             finally { syncing = false; }
         }
 
-        protected override void OnControlAdded(ControlEventArgs e)
+        /// <summary>TabControl takes only TabPages: the designer's shared controls page is kept as SharedControlsPage.</summary>
+        protected override Control.ControlCollection CreateControlsInstance() { return new TabControls(this); }
+
+        private class TabControls : TabControl.ControlCollection
         {
-            base.OnControlAdded(e);
-            if (e.Control is UltraTabSharedControlsPage shared) SharedControlsPage = shared;
+            private readonly UltraTabControl owner;
+            public TabControls(UltraTabControl owner) : base(owner) { this.owner = owner; }
+            public override void Add(Control value)
+            {
+                if (value is UltraTabSharedControlsPage shared) owner.SharedControlsPage = shared;
+                else base.Add(value);
+            }
+        }
+
+        /// <summary>Moves the shared page's controls onto the shown tab's page (from the page that showed them before).</summary>
+        private void ShowSharedControls(UltraTab tab)
+        {
+            if (SharedControlsPage == null || tab?.TabPage == null) return;
+            if (sharedControls == null) sharedControls = SharedControlsPage.Controls.Cast<Control>().ToArray();
+            foreach (Control c in sharedControls) tab.TabPage.Controls.Add(c);
         }
 
         protected override void OnSelectedIndexChanged(EventArgs e)
@@ -230,8 +247,7 @@ namespace Infragistics.Win.UltraWinTabControl
             if (tab == lastSelected) return;
             UltraTab previous = lastSelected;
             lastSelected = tab;
-            if (SharedControlsPage != null && tab?.TabPage != null)
-                foreach (Control c in SharedControlsPage.Controls.Cast<Control>().ToArray()) tab.TabPage.Controls.Add(c);
+            ShowSharedControls(tab);
             SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(previous, tab));
             ActiveTabChanged?.Invoke(this, new ActiveTabChangedEventArgs(previous, tab));
         }
@@ -241,6 +257,7 @@ namespace Infragistics.Win.UltraWinTabControl
         {
             SyncPages();
             lastSelected = SelectedTab;
+            ShowSharedControls(lastSelected);
         }
     }
 }
