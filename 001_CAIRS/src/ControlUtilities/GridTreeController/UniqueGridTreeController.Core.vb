@@ -170,13 +170,8 @@ Namespace ControlUtilities.GridTreeController
                 LoadData_Failed(ex)
                 Exit Sub
             End Try
-            ' The grid is bound once the form is idle, so the caller (a form being shown) is not held.
-            Dim form As Form = m_ultraGridControl.FindForm()
-            If form IsNot Nothing AndAlso form.IsHandleCreated Then
-                form.BeginInvoke(New Action(AddressOf LoadDataAsync_Complete))
-            Else
-                LoadDataAsync_Complete()
-            End If
+            ' The grid is bound before the call returns: callers set up band 0's columns right after it.
+            LoadDataAsync_Complete()
         End Sub
 
         Private Sub LoadDataAsync_Complete()
