@@ -380,7 +380,7 @@ Partial Public Class SwitchSync
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.Saturday)) = False
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthInterval)) = Common.Schema.DataSync.MonthInterval.Undefined
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthDayNumber)) = dayOfMonth
-        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.monthInterval)) = monthWeekCount
+        drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthTheWeekOrder)) = monthWeekCount
         drSwitchSyncSchedule(schemaSwitchSyncSchedule.Fn(Schema.SwitchSyncSchedule.Fields.MonthTheWeekDayType)) = defaultTime
         Return drSwitchSyncSchedule
     End Function
