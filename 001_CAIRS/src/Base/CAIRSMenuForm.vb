@@ -241,7 +241,7 @@ Partial Public Class CAIRSMenuForm
 
         m_menuActions(actionKey) = New ActionItem With {.ActionKey = actionKey, .Text = caption, .Enabled = enabled, .Visible = True, .ImageIndexSmall = imageIndex, .ImageIndexLarge = imageIndex}
         If m_isSetUp AndAlso Not m_listingActions AndAlso NavControl IsNot Nothing Then
-            NavControl.SetActionsGroupNavBar(Me, m_menuActions, New List(Of String) From {actionKey}, False)
+            ListActionsInNavBar(New List(Of String) From {actionKey}, False)
         End If
     End Sub
     Private m_listingActions As Boolean
@@ -254,7 +254,7 @@ Partial Public Class CAIRSMenuForm
 
         m_menuActions(item.ActionKey) = item
         If m_isSetUp AndAlso Not m_listingActions AndAlso NavControl IsNot Nothing Then
-            NavControl.SetActionsGroupNavBar(Me, m_menuActions, New List(Of String) From {item.ActionKey}, False)
+            ListActionsInNavBar(New List(Of String) From {item.ActionKey}, False)
         End If
     End Sub
 
@@ -263,7 +263,7 @@ Partial Public Class CAIRSMenuForm
         Dim item As ActionItem = Nothing
         If Not m_menuActions.TryGetValue(actionKey, item) Then Exit Sub
         item.Enabled = enabled
-        If m_isSetUp AndAlso NavControl IsNot Nothing Then NavControl.SetActionsGroupNavBar(Me, m_menuActions, New List(Of String) From {actionKey}, False)
+        If m_isSetUp AndAlso NavControl IsNot Nothing Then ListActionsInNavBar(New List(Of String) From {actionKey}, False)
     End Sub
 
     ''' <summary>Adds a view to this form's list of views.</summary>
@@ -288,15 +288,25 @@ Partial Public Class CAIRSMenuForm
         Finally
             m_listingActions = False
         End Try
-        If NavControl IsNot Nothing Then NavControl.SetActionsGroupNavBar(Me, m_menuActions, m_menuActions.Keys.ToList, resetActions)
+        If NavControl IsNot Nothing Then ListActionsInNavBar(m_menuActions.Keys.ToList, resetActions)
 
         If resetViews Then m_views.Clear()
         SetViews()
-        If NavControl IsNot Nothing Then
-            Dim selectedIndex As Integer = -1
-            If m_lastSelectedView IsNot Nothing Then selectedIndex = m_views.Keys.ToList.IndexOf(m_lastSelectedView)
-            NavControl.SetViewsGroupNavBar(m_views.ToList, resetViews, selectedIndex, IncludeSimpleView, IncludeBasicView, m_lastSelectedView)
-        End If
+        If NavControl IsNot Nothing Then ListViewsInNavBar(resetViews)
+    End Sub
+
+    ' The navigation bar's members are reached only here, so a form opened without the bar never
+    ' loads its type (it holds a WPF host, which does not load everywhere).
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Sub ListActionsInNavBar(ByVal actionKeys As List(Of String), ByVal reset As Boolean)
+        NavControl.SetActionsGroupNavBar(Me, m_menuActions, actionKeys, reset)
+    End Sub
+
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Sub ListViewsInNavBar(ByVal resetViews As Boolean)
+        Dim selectedIndex As Integer = -1
+        If m_lastSelectedView IsNot Nothing Then selectedIndex = m_views.Keys.ToList.IndexOf(m_lastSelectedView)
+        NavControl.SetViewsGroupNavBar(m_views.ToList, resetViews, selectedIndex, IncludeSimpleView, IncludeBasicView, m_lastSelectedView)
     End Sub
 
     ''' <summary>
