@@ -260,15 +260,26 @@ Namespace ControlUtilities.GridTreeController
             Return False
         End Function
 
-        ''' <summary>Loads the rows again with the criteria and search of the last load.</summary>
+        ''' <summary>
+        ''' Loads the rows again as LoadData does, with the criteria and parent record of the last load:
+        ''' the top band's rows are made anew from the loaded DataSet (a search would empty the list
+        ''' down to one row and wait for the grid to ask for the rest).
+        ''' </summary>
         Public Function ReloadData() As Boolean
             Dim e As New BeforeDataReloadEventArgs()
             RaiseEvent BeforeDataReload(Me, e)
             If e.Handled Then Return Not e.Failed
             Try
-                Search(PrimaryBand, PrimaryBand.SearchText, True)
-                RaiseEvent DataLoaded(Me, New DataLoadedEventArgs(False))
-                RaiseEvent AfterDataLoaded(Me, New DataLoadedEventArgs(False))
+                LoadData_Begin(PrimaryBand.ParentRowSearchColumns, m_primaryRecordSearchGuid)
+                m_ultraGridControl.DataSource = Nothing
+                m_UltraData.Rows.SetCount(0)
+                m_inInitialLoad = True
+                Try
+                    m_UltraData.Rows.SetCount(PrimaryBand.RowCount)
+                Finally
+                    m_inInitialLoad = False
+                End Try
+                LoadData_Complete(False)
                 Return True
             Catch ex As Exception
                 Return LoadData_Failed(ex)
