@@ -272,10 +272,10 @@ Namespace ControlUtilities.GridTreeController
             Try
                 LoadData_Begin(PrimaryBand.ParentRowSearchColumns, m_primaryRecordSearchGuid)
                 m_ultraGridControl.DataSource = Nothing
-                m_UltraData.Rows.SetCount(0)
+                m_UltraData.Rows.SetCount(0, True)
                 m_inInitialLoad = True
                 Try
-                    m_UltraData.Rows.SetCount(PrimaryBand.RowCount)
+                    m_UltraData.Rows.SetCount(PrimaryBand.RowCount, True)
                 Finally
                     m_inInitialLoad = False
                 End Try
