@@ -106,6 +106,10 @@ Public Class FrmOrderTroubleReportMenu
     ''' it as a work order. Failures are shown in an error form and not rethrown.
     ''' </summary>
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow)
+        If Not Me(row) Then
+            EditSelectedRecord_ShowSummaryDetails(row)
+            Exit Sub
+        End If
         Try
             Dim state As New Unique.Utilities.ModelState("WorkOrder.SELECT.DTO")
             state.HashTable("GUID") = Me.SelectedGuidInRow(row)
