@@ -382,7 +382,8 @@ Public Class Frm_SwitchSyncRecurrence
 
         Dim recurrenceType As Byte
 
-        nextDateTime = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime, False)), DateTime)
+        ' A schedule not yet set has no next run (DBNull): the pickers show now, as a click on its row sets them.
+        nextDateTime = ConvHelper.TryDate(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime, False)), Now)
         recurrenceType = CType(dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)), Byte)
 
 
