@@ -174,21 +174,21 @@ Public Class FrmCustomerCodeDetail
         ' By default only the Building type is listed. "All types" replaces that with an OR of the
         ' listed types, joined to the null-link condition by AND.
         If Not ShouldSearchAllItemTypes Then
-            sgByCustomerCode.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Building, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgByCustomerCode.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Building, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
         Else
             Dim sgPhoneTypes As New Utilities.Search.Group(Utilities.Search.SearchOperator.OR)
 
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Building, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Director, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Equipment, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Floor, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Hallway, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Mailstop, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Nameplate, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.TP, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Topographical, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.Wing, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
-            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.PhoneListType, False), "=", CType(ePhone.WorkZone, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Building, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Director, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Equipment, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Floor, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Hallway, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Mailstop, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Nameplate, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.TP, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Topographical, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.Wing, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
+            sgPhoneTypes.AddItemToSearch(New Utilities.Search.Item(baByCustomerCode.Fn(BilledAssignment.Fields.Item_Type, False), "=", CType(ePhone.WorkZone, Byte), DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
 
             sgByCustomerCode.AddGroupToSearch(sgPhoneTypes)
         End If

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The phone list types a billed number (BilledAssignment.PhoneListType) belongs to; the customer
+''' The phone list types a billed number (BilledAssignment.Item_Type) belongs to; the customer
 ''' code window lists its unassigned numbers by these types. Values follow the order of the types
 ''' in FrmCustomerCodeDetail, the only place that names them.
 ''' </summary>

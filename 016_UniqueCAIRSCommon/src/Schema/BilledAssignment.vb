@@ -279,7 +279,6 @@ Partial Public Class BilledAssignment
         ItemCode
         CustomerCodeGUID
         GuidBilledNameOrNumber
-        PhoneListType
         ItemType
         AssnType
         GUID
