@@ -12,10 +12,11 @@ Public MustInherit Class DisplayClassBase
     Public MustOverride Sub FillDisplaySchema(displaySchema As Defaults.DisplaySchemaData, displayKey As String) Implements IDisplayClass.FillDisplaySchema
 
     ''' <summary>
-    ''' Works only when a subclass overrides GetDisplayItemClass. The base version returns Nothing,
-    ''' leaving no item to fill.
+    ''' Works only when a subclass overrides GetDisplayItemClass. A class without display item
+    ''' classes (IsDisplayItemClassSupported False) has no item to fill and fills its own fields.
     ''' </summary>
     Protected Sub FillDisplaySchemaDefault(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
+        If Me.IsDisplayItemClassSupported = False Then Return
         Dim oSubClass As DisplayItemBase = Me.GetDisplayItemClass(displayKey)
         oSubClass.Fill(displaySchema, displayKey)
     End Sub
@@ -53,7 +54,7 @@ Public MustInherit Class DisplayClassBase
     Public Function GetAutoFillFields(displayKey As String) As Dictionary(Of String, DisplayItemBase.AutoFillField)
         Try
             ' When a subclass overrides IsDisplayItemClassSupported to return False, this skips
-            ' the item-class lookup. Only this method checks it.
+            ' the item-class lookup, as FillDisplaySchemaDefault does.
             If Me.IsDisplayItemClassSupported = False Then Return New Dictionary(Of String, DisplayItemBase.AutoFillField)
             Dim oSubClass As DisplayItemBase = Me.GetDisplayItemClass(displayKey)
             Dim returnAutoFieldList As Dictionary(Of String, DisplayItemBase.AutoFillField) = oSubClass.GetAutoFillFields()
