@@ -68,8 +68,9 @@ namespace Infragistics.Win.UltraWinGrid
             grid.CurrentCellChanged += Grid_CurrentCellChanged;
             grid.SelectionChanged += (s, e) => { if (!binding) AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(grid.SelectionMode == DataGridViewSelectionMode.FullRowSelect ? typeof(UltraGridRow) : typeof(UltraGridCell))); };
             grid.UserDeletingRow += Grid_UserDeletingRow;
-            grid.CellBeginEdit += (s, e) => { CancelEventArgs c = new CancelEventArgs(); BeforeEnterEditMode?.Invoke(this, c); e.Cancel = c.Cancel; };
-            grid.CellEndEdit += (s, e) => AfterExitEditMode?.Invoke(this, EventArgs.Empty);
+            grid.CellBeginEdit += (s, e) => { CancelEventArgs c = new CancelEventArgs(); BeforeEnterEditMode?.Invoke(this, c); e.Cancel = c.Cancel; if (!c.Cancel) RememberEdit(grid.Rows[e.RowIndex].Cells[e.ColumnIndex], null); };
+            grid.CellValidating += Grid_CellValidatingUnchanged;
+            grid.CellEndEdit += (s, e) => { UndoUnchangedCommit(); AfterExitEditMode?.Invoke(this, EventArgs.Empty); };
             grid.CellValidating += (s, e) =>
             {
                 if (!grid.IsCurrentCellInEditMode || BeforeExitEditMode == null) return;
@@ -504,8 +505,20 @@ namespace Infragistics.Win.UltraWinGrid
         internal bool CommitCurrentRow()
         {
             CurrencyManager cm = CurrencyManager;
-            cm?.EndCurrentEdit();
+            if (cm == null) return true;
+            // Mono's grid opens an edit of the row as soon as a cell enters edit mode; the control writes no row whose values
+            // were not changed, so such an edit is dropped rather than marking the row changed.
+            if (cm.Position >= 0 && cm.Position < cm.Count && cm.Current is System.Data.DataRowView view && view.IsEdit && !EditChangesRow(view.Row)) cm.CancelCurrentEdit();
+            else cm.EndCurrentEdit();
             return true;
+        }
+
+        private static bool EditChangesRow(System.Data.DataRow row)
+        {
+            if (!row.HasVersion(System.Data.DataRowVersion.Proposed) || !row.HasVersion(System.Data.DataRowVersion.Current)) return true;
+            foreach (System.Data.DataColumn c in row.Table.Columns)
+                if (!Equals(row[c, System.Data.DataRowVersion.Proposed], row[c, System.Data.DataRowVersion.Current])) return true;
+            return false;
         }
 
         /// <summary>Commits the pending edit of the active cell and row to the data source (a cell in edit mode that the user did not change writes nothing).</summary>
@@ -559,11 +572,49 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
+        // Mono's grid commits the cell in edit mode whenever it leaves edit mode (the window taking focus, a rebinding), typed
+        // in or not, writing to the row the value it reads back from the text shown (which a format may have cut short, e.g. a
+        // time without its seconds). The control updates a cell only when the user changed it: such a commit of unchanged text
+        // raises no update and is undone (the row's value and state are put back) when the edit ends.
+        private DataGridViewCell editCell;
+        private object editText;
+        private DataGridViewCell unchangedCommit;
+        private System.Data.DataRow unchangedRow;
+        private object unchangedValue;
+        private bool unchangedRowWasUnchanged;
+
+        /// <summary>The cell in edit mode and the text it shows (its formatted value when the edit began, or the text last committed).</summary>
+        private void RememberEdit(DataGridViewCell cell, object text) { editCell = cell; editText = text ?? cell.FormattedValue; unchangedCommit = null; }
+
+        private void Grid_CellValidatingUnchanged(object sender, DataGridViewCellValidatingEventArgs e)
+        {
+            unchangedCommit = null;
+            if (e.RowIndex < 0 || e.ColumnIndex < 0 || !grid.IsCurrentCellInEditMode) return;
+            DataGridViewCell cell = grid.Rows[e.RowIndex].Cells[e.ColumnIndex];
+            if (cell != editCell || !Equals(cell.EditedFormattedValue, editText)) return;
+            unchangedCommit = cell;
+            unchangedRow = (cell.OwningRow.DataBoundItem as System.Data.DataRowView)?.Row;
+            unchangedValue = cell.Value;
+            unchangedRowWasUnchanged = unchangedRow != null && unchangedRow.RowState == System.Data.DataRowState.Unchanged && !unchangedRow.HasVersion(System.Data.DataRowVersion.Proposed);
+        }
+
+        private void UndoUnchangedCommit()
+        {
+            DataGridViewCell cell = unchangedCommit;
+            unchangedCommit = null;
+            if (cell == null || unchangedRow == null || cell.DataGridView != grid || !(grid.Columns[cell.ColumnIndex].DataPropertyName is string name) || !unchangedRow.Table.Columns.Contains(name)) return;
+            if (unchangedRowWasUnchanged && unchangedRow.RowState == System.Data.DataRowState.Modified) unchangedRow.RejectChanges();
+            else if (!Equals(unchangedRow[name], unchangedValue)) unchangedRow[name] = unchangedValue;
+        }
+
         private void Grid_CellValueChanged(object sender, DataGridViewCellEventArgs e)
         {
             if (binding || e.RowIndex < 0 || e.ColumnIndex < 0) return;
             DataGridViewRow r = grid.Rows[e.RowIndex];
             if (r.IsNewRow) return;
+            DataGridViewCell changed = r.Cells[e.ColumnIndex];
+            if (changed == unchangedCommit) return;
+            if (changed == editCell && grid.IsCurrentCellInEditMode) RememberEdit(changed, changed.EditedFormattedValue);
             UltraGridRow row = WrapRow(r);
             AfterCellUpdate?.Invoke(this, new CellEventArgs(row.Cells[e.ColumnIndex]));
             InitializeRow?.Invoke(this, new InitializeRowEventArgs(row, true));

@@ -1,3 +1,5 @@
+Imports System.Windows.Forms
+
 ''' <summary>The client's record editor: the rules it applies before a record is saved.</summary>
 Public Class AddModifyDisplayControlTests
 
@@ -96,6 +98,36 @@ Public Class AddModifyDisplayControlTests
             Assert.Same(order, amc.DisplayTable)
             order.Rows(0)("Note") = "new"
             Assert.False(amc.ValidateAMCData(False))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARecordShownInAWindowIsChangedOnlyByTheUsersEdit()
+        ' A logged exception's time, shown without its seconds (Frm_TabServiceExceptionLogDetailsGenMenu).
+        Dim ds As DataSet = NewRecord()
+        ds.Tables(0).Columns.Add("Date_Time", GetType(Date))
+        ds.Tables(0).Rows(0)("Date_Time") = New Date(2024, 1, 2, 9, 30, 15)
+        ds.AcceptChanges()
+        Using f As New Form, amc As New CAIRS.AddModifyDisplayControl With {.Dock = DockStyle.Fill}, other As New TextBox With {.Dock = DockStyle.Top}
+            f.Controls.Add(amc)
+            f.Controls.Add(other)
+            amc.Initialize(ds, 0, False)
+            amc.TheGrid.DisplayLayout.Bands(0).Columns("Date_Time").Format = "MM/dd/yyyy hh:mm tt"
+            f.Show()
+            Dim view As DataGridView = amc.TheGrid.Controls.OfType(Of DataGridView).Single
+            view.Focus()
+            view.CurrentCell = view.Rows(0).Cells("Date_Time")
+            other.Focus()
+            Application.DoEvents()
+            Assert.False(amc.HasChanges)
+            Assert.Equal(New Date(2024, 1, 2, 9, 30, 15), ds.Tables(0).Rows(0)("Date_Time"))
+
+            view.Focus()
+            view.CurrentCell = view.Rows(0).Cells("Name")
+            view.EditingControl.Text = "Acme"
+            other.Focus()
+            Assert.True(amc.HasChanges)
+            Assert.Equal("Acme", ds.Tables(0).Rows(0)("Name"))
         End Using
     End Sub
 
