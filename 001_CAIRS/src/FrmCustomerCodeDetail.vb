@@ -143,7 +143,7 @@ Public Class FrmCustomerCodeDetail
     ''' That link is what moves a number from unassigned to related.
     ''' </summary>
     Private Sub m_treeRelatedNumbers_SaveDataAfterCreateChildModelState(ByVal sender As Object, ByVal e As Utilities.ModelEventArgs) Handles m_treeRelatedNumbers.SaveDataAfterCreateChildModelState
-        e.ModelState.HashTable(BilledAssignment.Fields.GuidBilledNameOrNumber.ToString()) = Me.m_guidDetails
+        e.ModelState.HashTable(BilledAssignment.Fields.Customer_Code_GUID.ToString()) = Me.m_guidDetails
     End Sub
 #End Region
 

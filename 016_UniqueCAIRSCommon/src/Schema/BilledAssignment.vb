@@ -278,7 +278,6 @@ Partial Public Class BilledAssignment
         Item_Type
         ItemCode
         CustomerCodeGUID
-        GuidBilledNameOrNumber
         ItemType
         AssnType
         GUID
