@@ -63,6 +63,14 @@ Public NotInheritable Class DaoTestDatabase
         Next
     End Sub
 
+    ''' <summary>A table's name; for a view, the tables and views it reads (their own sources first), then the view: in the order CreateTables takes them.</summary>
+    Public Shared Function WithSources(name As String) As IEnumerable(Of String)
+        Dim view = TryCast(Unique.CAIRS.Common.Schema.Utility.TableCreationManagement.GetDataDefinitionObjectByName(name), Unique.CAIRS.Common.Schema.IClsDatabaseView)
+        If view Is Nothing Then Return {name}
+        Return System.Text.RegularExpressions.Regex.Matches(view.CreateViewSelectQueryText(DBField.EnumDBType.SQLServer), "(?:FROM|JOIN)\s+(\w+)").Cast(Of System.Text.RegularExpressions.Match).
+            Select(Function(m) m.Groups(1).Value).Distinct.SelectMany(AddressOf WithSources).Concat({name}).Distinct
+    End Function
+
     ''' <summary>The column's default as the creator writes it (DbFieldDefault), for the columns an insert leaves out.</summary>
     Private Shared Function SqlDefault(c As DataColumn, fields As DBFieldCollection) As String
         Dim field As DBField = fields.Cast(Of DBField).FirstOrDefault(Function(f) String.Equals(f.NameInView, c.ColumnName, StringComparison.OrdinalIgnoreCase))

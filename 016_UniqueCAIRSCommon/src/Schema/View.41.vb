@@ -296,7 +296,7 @@ Namespace Schema
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class VendorInvoiceCallChargeDetailBilled
-            Implements Utilities.IClsDataDefinition
+            Implements Utilities.IClsDataDefinition, IClsDatabaseView
 #Region "Meta"
             ''' <summary>
             ''' Registers the same three action classes as the unbilled and summary views.
@@ -328,7 +328,7 @@ Namespace Schema
             ''' <summary>
             ''' Billed rows only: the first half of the combined query, with no union.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim str As New StringBuilder(1024)
 
@@ -355,7 +355,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached per instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -373,7 +373,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName As String Implements Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
@@ -384,7 +384,7 @@ Namespace Schema
 
         ' keeps the charge detail from the selected file
         Partial Public Class VendorInvoiceCallChargeDetailUnbilled
-            Implements Unique.Utilities.IClsDataDefinition
+            Implements Unique.Utilities.IClsDataDefinition, IClsDatabaseView
 #Region "Meta"
             ''' <summary>
             ''' Same action classes as the billed and summary views.
@@ -416,7 +416,7 @@ Namespace Schema
             ''' Unbilled rows only: the second half of the combined query, including its outer
             ''' apply.
             ''' </summary>
-            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String
+            Public ReadOnly Property CreateViewSelectQueryText(ByVal databaseType As Utilities.DBField.enumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
                 Get
                     Dim str As New StringBuilder(1024)
 
@@ -445,7 +445,7 @@ Namespace Schema
             ''' <summary>
             ''' Built on first use and cached per instance.
             ''' </summary>
-            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields
+            Public ReadOnly Property ViewFields As Utilities.DBFieldCollection Implements Unique.Utilities.IClsDataDefinition.DataFields, IClsDatabaseView.ViewFields
                 Get
                     If m_DbFields Is Nothing Then
                         m_DbFields = GetFields()
@@ -463,7 +463,7 @@ Namespace Schema
                 End Get
             End Property
 
-            Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName
+            Public ReadOnly Property ViewName As String Implements Unique.Utilities.IClsDataDefinition.TableOrViewName, IClsDatabaseView.ViewName
                 Get
                     Return ViewNameShared
                 End Get
