@@ -36,14 +36,14 @@ Public Class AssignedInventoryReportFuture
 
         ' The aliases come from AssignedInventoryFutureSummary, so the summary schema must
         ' carry these four column names.
-        strCurrent_Équipement = AssignedInventoryFutureSummary.Fields.Current_Equipment.ToString
-        strCurrent_No_de_têteledocuments = AssignedInventoryFutureSummary.Fields.CurrentNo_of_Printer_Document_Copiers.ToString
-        strTotal_AA_Charges = AssignedInventoryFutureSummary.Fields.Total_AA_Charges.ToString
-        strTotal_Charges = AssignedInventoryFutureSummary.Fields.Total_Charges.ToString
+        strCurrent_Équipement = AssignedInventoryFutureSummary.Fields.Account_Count.ToString
+        strCurrent_No_de_têteledocuments = AssignedInventoryFutureSummary.Fields.Total_One_Time_Charges.ToString
+        strTotal_AA_Charges = AssignedInventoryFutureSummary.Fields.Total_Recurring_Charges.ToString
+        strTotal_Charges = AssignedInventoryFutureSummary.Fields.Total_Quantity.ToString
         Return groupByFields & If(groupByFields = String.Empty, String.Empty, ",") & " COUNT(" & assignedInv.Fn(AssignedInvReport.Fields.Equipment_Name) & ") AS " & strCurrent_Équipement &
-               ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.FullPages) & ") AS " & strCurrent_No_de_têteledocuments &
-                ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.NonCountablePages) & ") AS " & strTotal_AA_Charges &
-                 ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.Recurring_Cost) & ") AS " & strTotal_Charges
+               ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.One_Time_Cost) & ") AS " & strCurrent_No_de_têteledocuments &
+                ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.Recurring_Cost) & ") AS " & strTotal_AA_Charges &
+                 ", SUM(" & assignedInv.Fn(AssignedInvReport.Fields.Quantity) & ") AS " & strTotal_Charges
     End Function
 
     ''' <summary>

@@ -33,9 +33,6 @@ Namespace Schema
                 Fiscal_Year
                 WorkOrderGUID
                 End_User_Individual_Name
-                ' Page counts 018 AssignedInventoryReportFuture sums for printers and copiers; no table holds them (NULL).
-                FullPages
-                NonCountablePages
             End Enum
         End Class
     End Class

@@ -63,9 +63,6 @@ Partial Public Class View
 			dbFields.Add(New DBField(schViewInvReportWorkOrders.ViewName, schViewInvReportWorkOrders.Fn(Schema.View.AssignedInvReportWorkOrders.Fields.WorkOrderGUID), View.AssignedInvReport.Fields.WorkOrderGUID.ToString, GetType(Guid)))
 			dbFields.Add(New DBField(schViewInvReportEquipmentServiceItem.ViewName, schViewInvReportEquipmentServiceItem.Fn(Schema.View.AssignedInvReportEquipmentServiceItem.Fields.End_User_Individual_Name), View.AssignedInvReport.Fields.End_User_Individual_Name.ToString, GetType(String)))
 
-			dbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", View.AssignedInvReport.Fields.FullPages.ToString, GetType(Decimal)))
-			dbFields.Add(New DBField(String.Empty, "CAST(NULL AS DECIMAL)", View.AssignedInvReport.Fields.NonCountablePages.ToString, GetType(Decimal)))
-
 			Return dbFields
 		End Function
 

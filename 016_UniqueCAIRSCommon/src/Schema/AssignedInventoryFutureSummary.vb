@@ -16,11 +16,6 @@ Partial Public Class View
             Total_One_Time_Charges
             Total_Recurring_Charges
             Total_Quantity
-            ' The totals 018 AssignedInventoryReportFuture's summary selects.
-            Current_Equipment
-            CurrentNo_of_Printer_Document_Copiers
-            Total_AA_Charges
-            Total_Charges
 
         End Enum
 
@@ -54,10 +49,6 @@ Partial Public Class View
             fieldCollection.Add(New DBField(Me.TableName, Fields.Total_One_Time_Charges.ToString, True, GetType(Decimal)))
             fieldCollection.Add(New DBField(Me.TableName, Fields.Total_Recurring_Charges.ToString, True, GetType(Decimal)))
             fieldCollection.Add(New DBField(Me.TableName, Fields.Total_Quantity.ToString, True, GetType(Decimal)))
-            fieldCollection.Add(New DBField(Me.TableName, Fields.Current_Equipment.ToString, True, GetType(Integer)))
-            fieldCollection.Add(New DBField(Me.TableName, Fields.CurrentNo_of_Printer_Document_Copiers.ToString, True, GetType(Decimal)))
-            fieldCollection.Add(New DBField(Me.TableName, Fields.Total_AA_Charges.ToString, True, GetType(Decimal)))
-            fieldCollection.Add(New DBField(Me.TableName, Fields.Total_Charges.ToString, True, GetType(Decimal)))
 
             Return fieldCollection
         End Function
