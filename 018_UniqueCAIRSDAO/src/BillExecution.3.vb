@@ -386,8 +386,8 @@ Partial Friend Class BillExecution
 
             Dim searchGroup As New Search.Group(SearchOperator.[And])
 
-            searchGroup.AddItemToSearch(New Search.Item(startDateFieldName, "=", dtStart, DbType.Date))
-            searchGroup.AddItemToSearch(New Search.Item(endDateFieldName, "=", dtEnd, DbType.Date))
+            If dtStart <> Nothing Then searchGroup.AddItemToSearch(New Search.Item(startDateFieldName, "=", dtStart, DbType.Date))
+            If dtEnd <> Nothing Then searchGroup.AddItemToSearch(New Search.Item(endDateFieldName, "=", dtEnd, DbType.Date))
             searchGroup.AddItemToSearch(New Search.Item(orgGuidFieldName, "=", acctType, DbType.Byte))
 
             MyBase.DoList(p_modelState, searchGroup, "BillExecution.List.ListDetails", String.Concat(" ORDER BY ", View.PortalBalanceCombinedDetail.AdditionalFields.Category.ToString), Nothing)
