@@ -3,7 +3,7 @@ Option Explicit On
 Imports Unique.CAIRS
 
 ''' <summary>
-''' Menu list of Sites: the records of Common.Actions.Site (its list, open, new, insert, update, delete actions), opened in FrmSiteMain.
+''' Menu list of Sites: every site as the site selection's tree loads them (Maintenance.LIST.SiteWithStandardSearch; Site.LIST answers the site tree dataset instead), with the open, new, insert, update and delete actions of Common.Actions.Site, opened in FrmSiteMain.
 ''' </summary>
 Public Class Frm_SettingsTabSites
     Inherits CAIRSMenuTreeForm
@@ -18,7 +18,7 @@ Public Class Frm_SettingsTabSites
         settings.Caption = "Sites"
         settings.BannerImage = My.Resources.Images.Sites_24
         With settings.ActionItems
-            .List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.List)
+            .List = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Maintenance.SiteList)
             .SelectRecord = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.[Select], MenuListHelper.EnableForRecordState.SelectedRow)
             .InsertBegin = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.InsertBegin)
             .Insert = New MenuListHelper.MenuActions.ActionItem(Common.Actions.Site.Insert)
