@@ -3,7 +3,7 @@ Option Explicit On
 Imports Unique.CAIRS
 
 ''' <summary>
-''' Menu list of Favorites: the records of Common.Actions.UserFavoriteMain (its list, open, new, insert, update, delete actions), opened in the generic record window.
+''' Menu list of Favorites: the signed-in user's records of Common.Actions.UserFavoriteMain (its list, open, new, insert, update, delete actions), opened in the generic record window.
 ''' </summary>
 Public Class FrmFavoritesMenu
     Inherits CAIRSMenuTreeForm
@@ -27,6 +27,18 @@ Public Class FrmFavoritesMenu
         End With
         Return settings
     End Function
+
+    ''' <summary>The favorites are the signed-in user's: the list action lists the records of the user its GUID names (UserGUID).</summary>
+    Protected Overrides Sub LoadTreeData_AddModelStateKeys(ByVal customSearch As System.Collections.Generic.List(Of Unique.Utilities.UniqueModelStateItem))
+        MyBase.LoadTreeData_AddModelStateKeys(customSearch)
+        customSearch.Add(Unique.Utilities.UniqueModelStateItem.CreateForConstant("GUID", Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID))
+    End Sub
+
+    ''' <summary>A new favorites record is the signed-in user's.</summary>
+    Protected Overrides Sub CreateNewRecord()
+        Dim frm As FrmGenericEditMain = CreateNewEditForm()
+        If frm IsNot Nothing Then frm.ShowAddNewForm(Unique.Framework.SystemSetting.Data.ApplicationData.Privileges.UserGUID, Common.Schema.UserSettingsFavorites.Fields.UserGUID.ToString())
+    End Sub
 
     ''' <summary>The actions the menu entry's privileges are checked against.</summary>
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup

@@ -4,8 +4,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' List keys through the in-process dispatcher, one of each kind of mend: a handler pointed at the
 ''' columns its view has, a column its handler names given to its table, the site level dropdown
-''' keyed on the level number the sites hold, a join that names its first table, and the custom
-''' fields a package's field list adds to its field dropdown.
+''' keyed on the level number the sites hold, a join that names its first table, the custom
+''' fields a package's field list adds to its field dropdown, and a handler's parent field named as its table names it.
 ''' </summary>
 Public Class ListNameKeyTests
     Implements IClassFixture(Of DaoTestDatabase), IDisposable
@@ -17,7 +17,7 @@ Public Class ListNameKeyTests
         NewSession()
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "Switch", "UserSettings",
-                        "SiteLevel", "SwitchSiteAssociation", "BillingGlobalInfo", "SwitchScriptActionArgAssoc", "SwitchScriptParameter", "SwitchScriptArgsToParameters", "ConfigurationPackageFields")
+                        "SiteLevel", "SwitchSiteAssociation", "BillingGlobalInfo", "SwitchScriptActionArgAssoc", "SwitchScriptParameter", "SwitchScriptArgsToParameters", "ConfigurationPackageFields", "UserSettingsFavorites")
     End Sub
 
     ''' <summary>The process signs in afresh on this class's database (the session of another class's database is dropped with it).</summary>
@@ -89,6 +89,14 @@ Public Class ListNameKeyTests
         Dim ms As ModelState = Send("ConfigurationPackageFields.LIST", "GUID", package, "Package_Type", CByte(Unique.CAIRS.Common.Schema.ConfigurationPackage.PackageType.None))
         Dim added As DataRow = Table(ms, "DropDown_Field_Name").Select("ValueKEY = 'Shoe size'").Single()
         Assert.Equal("Custom Field", added("Display"))
+    End Sub
+
+    <Fact>
+    Public Sub FavoritesListTheRecordOfTheUserTheirGuidNames()
+        Dim user As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO UserSettingsFavorites (GUID, UserGUID, View_Style, Arrangement_Method) VALUES (NEWID(), '" & user.ToString & "', 1, 2), (NEWID(), NEWID(), 0, 0)")
+
+        Assert.Equal({CByte(2)}, Table(Send("UserFavoriteMain.LIST", "GUID", user)).Rows.Cast(Of DataRow).Select(Function(r) CByte(r("Arrangement_Method"))).ToArray)
     End Sub
 
 End Class

@@ -95,7 +95,6 @@ Partial Public Class UserSettingsFavorites
         UserGUID
         View_Style
         Arrangement_Method
-        UserSettingsGUID
     End Enum
 End Class
 
