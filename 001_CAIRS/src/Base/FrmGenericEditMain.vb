@@ -379,7 +379,14 @@ Partial Public Class FrmGenericEditMain
         Dim frm As FrmGenericEditDetails = EnsureDetailsForm()
         Dim loaded As Boolean
         If detailRecordGuid = Guid.Empty Then
-            loaded = frm.NewRecord(parentRecordGuid)
+            ' The parent's key and the other default values are set on the new record's row below: the row is loaded before NewRecord returns.
+            Dim loadSync As Boolean = frm.ForceLoadSync
+            frm.ForceLoadSync = True
+            Try
+                loaded = frm.NewRecord(parentRecordGuid)
+            Finally
+                frm.ForceLoadSync = loadSync
+            End Try
         Else
             loaded = frm.LoadDetails(detailRecordGuid, parentRecordGuid)
         End If
