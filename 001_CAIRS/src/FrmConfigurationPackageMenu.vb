@@ -33,9 +33,6 @@ Partial Public Class FrmConfigurationPackageMenu
         result.BannerImage = My.Resources.Images.Inventory_24
         result.Caption = "Configuration Package"
 
-        result.ViewList.Add(Schema.View.ConfigurationPackageList.AdditionalFields.ManufacturersList.ToString())
-        result.ViewList.Add(Schema.View.ConfigurationPackageList.AdditionalFields.RelationshipTypesList.ToString())
-
         ' Adds a menu action that opens category management for packages.
         Dim actionSet As New ControlUtilities.Generic.UniqueActionSet(New Actions.ConfigurationPackageCategory, Nothing)
         actionSet.CustomCaption = "Manage Package Categories"

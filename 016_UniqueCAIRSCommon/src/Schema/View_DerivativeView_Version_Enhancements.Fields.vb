@@ -12,10 +12,6 @@ Namespace Schema
                 Organization
                 OrganizationGUID
                 Configuration_Package_Category
-                ' Group-by view keys of the client's FrmConfigurationPackageMenu (its ViewList); the view
-                ' selects no column of these names, so the menu offers them under their keys.
-                ManufacturersList
-                RelationshipTypesList
             End Enum
         End Class
     End Class
