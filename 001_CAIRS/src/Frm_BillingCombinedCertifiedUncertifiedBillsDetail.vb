@@ -103,7 +103,7 @@ Public Class Frm_BillingCombinedCertifiedUncertifiedBillsDetail
         Dim uncertifiedBills As New BillingUncertifiedBillsList
 
         LoadTree(m_treeCertifiedBills, Me.grdCertifiedBills, Me.srchCertifiedBills, "BillingCertifiedBills.LIST", GetSearchGroup(certifiedBills.Fn(BillingCertifiedBillsList.Fields.Fiscal_Year), certifiedBills.Fn(BillingCertifiedBillsList.Fields.BillingCyclePlanGUID)))
-        LoadTree(m_treeUncertifiedBills, Me.grdUncertifiedBills, Me.srchUncertifiedBills, "BillingCertifiedBills.LIST.Uncertified", GetSearchGroup(uncertifiedBills.Fn(BillingUncertifiedBillsList.Fields.BillingCyclePeriod), uncertifiedBills.Fn(BillingUncertifiedBillsList.Fields.BillingCyclePlanGUID)))
+        LoadTree(m_treeUncertifiedBills, Me.grdUncertifiedBills, Me.srchUncertifiedBills, "BillingCertifiedBills.LIST.Uncertified", GetSearchGroup(uncertifiedBills.Fn(BillingUncertifiedBillsList.Fields.Fiscal_Year), uncertifiedBills.Fn(BillingUncertifiedBillsList.Fields.BillingCyclePlanGUID)))
 
     End Sub
 
@@ -184,8 +184,8 @@ Public Class Frm_BillingCombinedCertifiedUncertifiedBillsDetail
         Dim oGroupParent As New Search.Group(Search.SearchOperator.AND)
         With oGroupParent
             'Set search parameters
-            .AddItemToSearch(New Search.Item(fnFiscal_Year, "=", GetAMCValue(BillingCertifiedPeriodList.Fields.CyclePeriod), DbType.String, "", Search.SimpleSqlFunctionType.None))
-            .AddItemToSearch(New Search.Item(fnBillingCyclePlanGUID, "=", GetAMCValue(BillingCertifiedPeriodList.Fields.BillingCyclePlanGUID), DbType.Guid, "", Search.SimpleSqlFunctionType.None))
+            .AddItemToSearch(New Search.Item(fnFiscal_Year, "=", GetAMCValue(BillingCertifiedPeriodList.Fields.Fiscal_Year), DbType.String, "", Search.SimpleSqlFunctionType.None))
+            .AddItemToSearch(New Search.Item(fnBillingCyclePlanGUID, "=", GetAMCValue(BillingCertifiedPeriodList.Fields.GUID), DbType.Guid, "", Search.SimpleSqlFunctionType.None))
         End With
 
         Return oGroupParent

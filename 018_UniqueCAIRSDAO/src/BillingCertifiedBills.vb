@@ -109,10 +109,9 @@ Public Class BillingCertifiedBills
 
     Private Sub Do_ListPeriod(ByVal p_modelState As ModelState)
         Dim schBillPeriodList As New BillingCertifiedPeriodList
-        ' Newest period first by year, month and day, then by certifier and certification
-        ' date, all descending.
+        ' Newest period first by year, month and day, all descending.
         MyBase.DoList(p_modelState, "BillingCertifiedBills.List.Period", Nothing, _
-        "ORDER BY " + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.BilledYear) + " DESC," + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.BilledMonth) + " DESC," + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.BilledDay) + " DESC," + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.CertifyUser) + " DESC," + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.CertifyDate) + " DESC")
+        "ORDER BY " + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.Fiscal_Year) + " DESC," + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.From_Month) + " DESC," + schBillPeriodList.Fn(BillingCertifiedPeriodList.Fields.From_Day) + " DESC")
     End Sub
 
 End Class

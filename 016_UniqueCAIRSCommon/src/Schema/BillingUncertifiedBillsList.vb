@@ -104,7 +104,6 @@ Partial Public Class View
 		    Fiscal_Year
 		    From_Date
 		    To_Date
-		    BillingCyclePeriod
 		End Enum
 	End Class
 End Class

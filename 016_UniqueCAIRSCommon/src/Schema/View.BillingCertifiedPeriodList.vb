@@ -171,13 +171,6 @@ Namespace Schema
                 To_Day
                 Total_Certified_Bills
                 Total_Uncertified_Bills
-                CyclePeriod
-                BillingCyclePlanGUID
-                BilledYear
-                BilledMonth
-                BilledDay
-                CertifyUser
-                CertifyDate
             End Enum
         End Class
 
