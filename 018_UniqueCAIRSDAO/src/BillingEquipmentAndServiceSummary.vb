@@ -28,18 +28,16 @@ Public Class BillingEquipmentAndServiceSummary
 
     Protected Overrides Function DoSummaryList_SelectClauseOverrideFields(ByVal p_modelState As Utilities.ModelState, ByVal groupByFields As String, displayKey As String) As String
         Dim billSummaryCharges As BillSummaryRecurringAndOneTimeCharges = DirectCast(m_actionClass.DisplayList, DisplayItemBase(Of BillSummaryRecurringAndOneTimeCharges)).SchemaRef
-        Dim strMACSUM As String = billSummaryCharges.Fn(BillSummaryRecurringAndOneTimeCharges.Fields.MACSUM)
-        Dim strMACS As String = billSummaryCharges.Fn(BillSummaryRecurringAndOneTimeCharges.Fields.MACS)
-        Dim strUnbilled_OneTime_Charges As String = billSummaryCharges.Fn(BillSummaryRecurringAndOneTimeCharges.Fields.UnbilledOneTime)
+        Dim strMACSUM As String = billSummaryCharges.Fn(BillSummaryRecurringAndOneTimeCharges.Fields.Total_Recurring_Charge)
+        Dim strMACS As String = billSummaryCharges.Fn(BillSummaryRecurringAndOneTimeCharges.Fields.Total_Quantity)
+        Dim strUnbilled_OneTime_Charges As String = billSummaryCharges.Fn(BillSummaryRecurringAndOneTimeCharges.Fields.Total_One_Time_Charge)
 
         '--- Remove the aggregated field column from the group by in case it exists
         groupByFields = Text.RegularExpressions.Regex.Replace(groupByFields, String.Format("{0},?", strMACSUM), String.Empty)
-        ' MACSUM is removed before MACS. If the MACSUM field name starts with the MACS field
-        ' name, the reverse order would leave a fragment of it behind.
         groupByFields = Text.RegularExpressions.Regex.Replace(groupByFields, String.Format("{0},?", strMACS), String.Empty)
         groupByFields = Text.RegularExpressions.Regex.Replace(groupByFields, String.Format("{0},?", strUnbilled_OneTime_Charges), String.Empty)
         ' Each sum is aliased to its own column name, so the summary keeps the same columns as
-        ' the detail list. For example, "Site" gives "Site,SUM(MACSUM) AS MACSUM,...".
+        ' the detail list. For example, "Site" gives "Site,SUM(Total_Recurring_Charge) AS Total_Recurring_Charge,...".
         Return groupByFields & If(groupByFields = String.Empty, String.Empty, ",") & "SUM(" & strMACSUM & ") AS " & strMACSUM & "," &
                                                                                      "SUM(" & strMACS & ") AS " & strMACS & "," &
                                                                                       "SUM(" & strUnbilled_OneTime_Charges & ") AS " & strUnbilled_OneTime_Charges

@@ -167,9 +167,6 @@ Partial Public Class View
             Total_Recurring_Charge
             Total_Quantity
             EquipID
-            MACSUM
-            MACS
-            UnbilledOneTime
         End Enum
     End Class
 
