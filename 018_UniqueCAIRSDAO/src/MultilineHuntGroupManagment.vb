@@ -23,8 +23,8 @@ Public Class MultilineHuntGroupManagment
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As New DAOBaseHelper(New Actions.MultilineHuntGroupManagment, "MultilineHuntGroupManagment")
         ' Lists are sorted by number record and then by position in the group.
-        daoSettings.PrimarySortField = View.MultilineHuntGroupManagment.Fields.NumberRecord.ToString()
-        daoSettings.SecondarySortField = View.MultilineHuntGroupManagment.Fields.PositionInGroup.ToString()
+        daoSettings.PrimarySortField = View.MultilineHuntGroupManagment.Fields.Number.ToString()
+        daoSettings.SecondarySortField = View.MultilineHuntGroupManagment.Fields.Position.ToString()
         daoSettings.SourceSchema = New Unique.CAIRS.Common.Schema.View.MultilineHuntGroupManagment()
         daoSettings.Displays.InsertUpdate = "MultilineHuntGroupManagment.InsertUpdate"
         daoSettings.Displays.List = "MultilineHuntGroupManagment.List"
@@ -328,10 +328,10 @@ Public Class MultilineHuntGroupManagment
     ''' Returns a list of hunt groups associated to the specific set.
     ''' </summary>
     Protected Overrides Sub DoList(ByVal p_modelState As ModelState)
-        ' When a set GUID is supplied, the list is limited to records whose SetMainGuid
+        ' When a set GUID is supplied, the list is limited to records whose GUID (the set's)
         ' matches it. The setting stays on m_settings for later calls.
         If p_modelState.HashTable.Contains("GUID") Then
-            m_settings.ParentGuidFieldName = Unique.CAIRS.Common.Schema.View.MultilineHuntGroupManagment.Fields.SetMainGuid.ToString
+            m_settings.ParentGuidFieldName = Unique.CAIRS.Common.Schema.View.MultilineHuntGroupManagment.Fields.GUID.ToString
         End If
         MyBase.DoList(p_modelState)
 

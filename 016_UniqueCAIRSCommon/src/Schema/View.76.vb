@@ -425,9 +425,6 @@ Namespace Schema
             Manufacturer
             Device_Type
             SwitchType
-            NumberRecord
-            PositionInGroup
-            SetMainGuid
         End Enum
     End Class
 #End Region
