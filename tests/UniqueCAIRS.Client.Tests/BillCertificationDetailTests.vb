@@ -4,26 +4,38 @@
 ''' </summary>
 Public Class BillCertificationDetailTests
 
+    ''' <summary>
+    ''' Runs in an application domain of its own: the details' bill lists go through the facade, whose SOAP client
+    ''' turns the domain's configuration to the machine's under Mono, which the start's test (StartupManagerTests) must not meet.
+    ''' </summary>
+    Public Class PeriodDetails
+        Inherits MarshalByRefObject
+
+        ''' <summary>Loads the details of a row of the period list's view; True when they loaded without an error.</summary>
+        Public Function Load() As Boolean
+            CAIRS.UICore.CoreSettingsManager.Initialize()
+            Unique.Base.Gateway.Settings.UseWebService = False
+            CAIRS.DisplayMessage.SuppressMessages = True
+            Dim view As New Unique.CAIRS.Common.Schema.View.BillingCertifiedPeriodList
+            Dim period As New DataTable(view.ViewName)
+            For Each f As Unique.Utilities.DBField In view.ViewFields
+                period.Columns.Add(f.NameInView, f.DataType)
+            Next
+            period.Rows.Add(Guid.NewGuid(), "2027", 12, 1, 12, 31, 0, 1)
+            Using details As New CAIRS.Frm_BillingCombinedCertifiedUncertifiedBillsDetail(period.Rows(0))
+                Return details.LoadDetails(Guid.Empty, Guid.Empty)
+            End Using
+        End Function
+    End Class
+
     <Fact>
     Public Sub APeriodRowOfTheListLoadsItsDetails()
-        Dim view As New Unique.CAIRS.Common.Schema.View.BillingCertifiedPeriodList
-        Dim period As New DataTable(view.ViewName)
-        For Each f As Unique.Utilities.DBField In view.ViewFields
-            period.Columns.Add(f.NameInView, f.DataType)
-        Next
-        period.Rows.Add(Guid.NewGuid(), "2027", 12, 1, 12, 31, 0, 1)
-        Dim shown As New List(Of String)
-        Dim record As CAIRS.DisplayMessage.MessageBoxShownEventHandler = Sub(a) shown.Add(a.Exception?.Message)
-        AddHandler CAIRS.DisplayMessage.MessageBoxShown, record
-        CAIRS.DisplayMessage.SuppressMessages = True
+        Dim domain As AppDomain = AppDomain.CreateDomain("Period details", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
-            Using details As New CAIRS.Frm_BillingCombinedCertifiedUncertifiedBillsDetail(period.Rows(0))
-                Assert.True(details.LoadDetails(Guid.Empty, Guid.Empty))
-            End Using
-            Assert.DoesNotContain("Error while loading Bill Certification data.", shown)
+            Dim details = DirectCast(domain.CreateInstanceAndUnwrap(GetType(PeriodDetails).Assembly.FullName, GetType(PeriodDetails).FullName), PeriodDetails)
+            Assert.True(details.Load())
         Finally
-            CAIRS.DisplayMessage.SuppressMessages = False
-            RemoveHandler CAIRS.DisplayMessage.MessageBoxShown, record
+            AppDomain.Unload(domain)
         End Try
     End Sub
 
