@@ -327,7 +327,7 @@ Namespace DataLoader.SetManagement
 #Region " Automatic Call Distribution Member "
         ''' <summary>
         ''' Driven by directory lines, not buttons. Each distinct line GUID filters
-        ''' AutomaticCallDistributionMember by AutomaticCallDistributionGUID.
+        ''' AutomaticCallDistributionMember by DirLineGUID.
         ''' </summary>
         Private Function LoadSet_AutomaticCallDistributionMember(ByVal dsAll As DataSet, ByVal helpLine As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine) As Unique.CAIRS.Common.Helpers.SetDevice.DirectoryLine
             If helpLine.RowCount = 0 Then
@@ -710,7 +710,7 @@ Namespace DataLoader.SetManagement
 
         Protected Overrides ReadOnly Property FnGuid() As String
             Get
-                Return Schema.AutomaticCallDistributionMember.Fields.AutomaticCallDistributionGUID.ToString()
+                Return Schema.AutomaticCallDistributionMember.Fields.DirLineGUID.ToString()
             End Get
         End Property
 
