@@ -119,7 +119,7 @@ Public Class FrmCallFilter
         If parentGuid <> Guid.Empty Then ms.HashTable("GUID") = parentGuid
         WinController.TransferControl(ms)
         If ms.Exception IsNot Nothing Then Return Nothing
-        Dim ds As DataSet = TryCast(ms.HashTable("DataSet"), DataSet)
+        Dim ds As DataSet = TryCast(If(ms.HashTable("DataSet"), ms.HashTable("SiteTree_Dataset")), DataSet)
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return Nothing
         Return ds.Tables(0)
     End Function
