@@ -45,7 +45,7 @@ Public Class FrmGenericSiteListAssoc
         Dim associated As DataTable = TreeController.PrimaryDataSet.Tables(0)
         Dim mstate As New ModelState(Unique.CAIRS.Common.Actions.Site.List)
         WinController.TransferControl(mstate)
-        Dim dsSites As DataSet = CType(mstate.HashTable("DataSet"), DataSet)
+        Dim dsSites As DataSet = CType(mstate.HashTable("SiteTree_Dataset"), DataSet)
         For Each site As DataRow In dsSites.Tables(0).Rows
             Dim siteGuid As Guid = GuidHelper.ObjectToGuid(site("GUID"))
             If associated.Select(schema.SiteGuidFieldName & " = '" & siteGuid.ToString() & "'").Length = 0 Then
