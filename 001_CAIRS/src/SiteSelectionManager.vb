@@ -120,10 +120,10 @@ Const mc_HeaderWidth As Integer = 85
             Dim hash As New Schema.View.SiteInfoWithPath
             ' The GUID column is looked up by its raw field name, while name and code go through
             ' Fn.
-            Me.SelectedSiteGUID = GuidHelper.ObjectToGuid(gridRow.Cells(SiteInfoWithPath.Fields.SiteGUID.ToString).Value)
+            Me.SelectedSiteGUID = GuidHelper.ObjectToGuid(gridRow.Cells(SiteInfoWithPath.Fields.GUID.ToString).Value)
             ' ToString on Value throws when the cell value is Nothing.
-            Me.SelectedSiteName = gridRow.Cells(hash.Fn(SiteInfoWithPath.Fields.SiteName, False)).Value.ToString
-            Me.SelectedSiteCode = gridRow.Cells(hash.Fn(SiteInfoWithPath.Fields.SiteCode, False)).Value.ToString
+            Me.SelectedSiteName = gridRow.Cells(hash.Fn(SiteInfoWithPath.Fields.Site_Name, False)).Value.ToString
+            Me.SelectedSiteCode = gridRow.Cells(hash.Fn(SiteInfoWithPath.Fields.Site_Code, False)).Value.ToString
         End If
     End Sub
 #End Region
@@ -249,8 +249,8 @@ Const mc_HeaderWidth As Integer = 85
             ClearGrid(String.Empty)
 
             ' Fill dictionaries
-            Me.m_dictSiteByGUID = ADOMod.TransferDataTableToDictionary(Me.DtAllSites, SiteInfoWithPath.Fields.SiteGUID.ToString)
-            Me.m_dictByParentSiteGUID = ADOMod.TransferDataTableToDictionaryByGroup(Me.DtAllSites, SiteInfoWithPath.Fields.ParentSiteGUID.ToString)
+            Me.m_dictSiteByGUID = ADOMod.TransferDataTableToDictionary(Me.DtAllSites, SiteInfoWithPath.Fields.GUID.ToString)
+            Me.m_dictByParentSiteGUID = ADOMod.TransferDataTableToDictionaryByGroup(Me.DtAllSites, SiteInfoWithPath.Fields.ParentGUID.ToString)
 
             ' Find minimum and maximum site level
             Me.MinimumSiteLevel = Nothing
@@ -259,7 +259,7 @@ Const mc_HeaderWidth As Integer = 85
             For Each objRow As Data.DataRow In Me.DtAllSites.Rows
                 ' SiteLevel is converted through Byte first, so a value outside 0 to 255 or a
                 ' non-numeric value throws instead of being read as a level.
-                Dim currentLevel As Int32 = CInt(CByte(objRow.Item(SiteInfoWithPath.Fields.SiteLevel.ToString)))
+                Dim currentLevel As Int32 = CInt(CByte(objRow.Item(SiteInfoWithPath.Fields.Site_Level.ToString)))
                 If Me.MinimumSiteLevel.HasValue = False Then
                     Me.MinimumSiteLevel = currentLevel
                     Me.MaximumSiteLevel = currentLevel
@@ -343,7 +343,7 @@ Const mc_HeaderWidth As Integer = 85
         dtFilteredSite = Me.DtAllSites.Clone
 
         For Each objRow As Data.DataRow In Me.DtAllSites.Rows
-            Dim parentSiteGuid As Guid = GuidHelper.ObjectToGuid(objRow.Item(SiteInfoWithPath.Fields.ParentSiteGUID.ToString))
+            Dim parentSiteGuid As Guid = GuidHelper.ObjectToGuid(objRow.Item(SiteInfoWithPath.Fields.ParentGUID.ToString))
             ' A site becomes a top-level row when it has no parent or its parent is not in the
             ' loaded set, for example when a search leaves the parent out. Sites whose parent was
             ' loaded are fetched later through the child bands.
