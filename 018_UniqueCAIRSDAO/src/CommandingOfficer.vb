@@ -37,7 +37,7 @@ Public Class CommandingOfficer
     End Sub
     ''' <summary>
     ''' Subscribers are ordered by last name, then first name, unless the request supplies its own
-    ''' order. The CO-modified column from the resolved view is added to the list.
+    ''' order. Only subscribers whose resolved commanding officer is the given GUID are listed.
     ''' </summary>
     Private Overloads Sub ListManagedSubscribers(ByVal p_modelState As ModelState)
 
@@ -45,7 +45,7 @@ Public Class CommandingOfficer
         Dim p_orderByClause As String = MyBase.DoList_OrderByClause(p_modelState, " ORDER BY " & _
             resolvedView.Fn(SubscriberMain.Fields.Last_Name) & "," & _
             resolvedView.Fn(SubscriberMain.Fields.First_Name))
-        Dim additionalFields As String = resolvedView.FnAdditional(View.SubCommandingOfficerResolved.AdditionalFields.Subscriber_COModified)
+        Dim additionalFields As String = resolvedView.FnAdditional(View.SubCommandingOfficerResolved.AdditionalFields.CommandingOfficerGuidResolved)
 
         MyBase.DoList(p_modelState, "Subscribers.List.ListWithCOGuid", additionalFields, p_orderByClause)
     End Sub

@@ -638,7 +638,6 @@ Partial Public Class View
         End Property
         Public Enum AdditionalFields
             CommandingOfficerGuidResolved
-            Subscriber_COModified
             CommandingOfficer
         End Enum
     End Class
