@@ -1100,9 +1100,8 @@ Public Class Subscribers : Inherits DAOBase
         'SD 14473 Change to ListUnofficialDetail to use the Account_Type for filtering in lieu of using the TCO
 
         Dim grpFilter As New Group(SearchOperator.AND)
-        ' A field named as a string column is compared with a Byte parameter holding the
-        ' Manager account type.
-        Dim filterFieldName As String = SubscriberUnofficialDetail.Fields.Account_TypeSTR.ToString()
+        ' The view's Account_Type column is compared with the Unofficial account type.
+        Dim filterFieldName As String = SubscriberUnofficialDetail.Fields.Account_Type.ToString()
 
         grpFilter.AddItemToSearch(New Item(filterFieldName, "=", Common.Schema.BillingAccount.Account_Type.Unofficial, DbType.Byte))
 

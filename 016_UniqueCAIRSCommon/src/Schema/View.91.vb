@@ -359,7 +359,6 @@ Partial Public Class View
             Billing_Start_Date
             Billing_End_Date
             Disabled
-            Account_TypeSTR
         End Enum
     End Class
 
