@@ -119,7 +119,7 @@ Public Class BillingCycleHistory
 
     Private Sub DoListFailedAccountsForBillCycle(ByVal p_modelState As ModelState)
         Dim displayListFailedAccounts As Common.Display.Keys.BillingCycleHistory.DisplayListFailedAccountsForBillCycle = m_actionClass.DisplayListFailedAccountsForBillCycle
-        DoList(p_modelState, displayListFailedAccounts.DisplayKey, displayListFailedAccounts.SchemaRef.Fn(Common.Schema.View.BillingCycleHistoryFailedAccountList.Fields.BillingCycleHistoryRef), displayListFailedAccounts.OrderByClause)
+        DoList(p_modelState, displayListFailedAccounts.DisplayKey, displayListFailedAccounts.SchemaRef.Fn(Common.Schema.View.BillingCycleHistoryFailedAccountList.Fields.BillingCycleHistoryGUID), displayListFailedAccounts.OrderByClause)
         displayListFailedAccounts = Nothing
     End Sub
 End Class

@@ -220,7 +220,6 @@ Namespace Schema
 			    Status
 			    Error_Message
 			    Technical_Details
-			    BillingCycleHistoryRef
 			End Enum
 		End Class
 	End Class
