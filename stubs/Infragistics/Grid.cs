@@ -33,7 +33,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGrid()
         {
             displayLayout = new UltraGridLayout(this);
-            grid = new DataGridView
+            grid = new BoundGridView
             {
                 Dock = DockStyle.Fill,
                 AllowUserToAddRows = false,
@@ -101,6 +101,20 @@ namespace Infragistics.Win.UltraWinGrid
             grid.KeyUp += (s, e) => OnKeyUp(e);
             grid.KeyPress += (s, e) => OnKeyPress(e);
             HookMoreEvents();
+        }
+
+        /// <summary>The DataGridView, whose add row is not made current where the bound list already holds a row that the grid has yet to show.</summary>
+        private sealed class BoundGridView : DataGridView
+        {
+            // Mono's CurrencyManager moves to a list's first row before it raises ListChanged, while the grid still shows only its
+            // add row there (and no current cell, the user not adding): made current, that add row would add a second row to the list.
+            private bool userAdding;
+            protected override void OnUserAddedRow(DataGridViewRowEventArgs e) { userAdding = true; try { base.OnUserAddedRow(e); } finally { userAdding = false; } }
+            protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
+            {
+                if (!userAdding && CurrentCell == null && rowIndex >= 0 && rowIndex == NewRowIndex && DataSource != null && BindingContext?[DataSource, DataMember].Count > rowIndex) return false;
+                return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
+            }
         }
 
         private MouseEventArgs Translate(MouseEventArgs e)

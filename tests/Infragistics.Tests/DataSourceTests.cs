@@ -34,6 +34,28 @@ namespace Infragistics.Tests
         }
 
         [Fact]
+        public void AddingTheFirstRow_ToAnEmptySourceWithAnAddRow_ShowsItOnce()
+        {
+            using (Form form = new Form())
+            {
+                UltraDataSource source = new UltraDataSource();
+                source.Band.Columns.Add("Name", typeof(string));
+                UltraGrid grid = new UltraGrid();
+                form.Controls.Add(grid);
+                grid.DataSource = source;
+                grid.DisplayLayout.Override.AllowAddNew = AllowAddNew.TemplateOnTop;
+                form.Show();
+
+                UltraDataRow row = source.Rows.Add(true);
+                row["Name"] = "first";
+
+                Assert.Equal(1, source.Rows.Count);
+                Assert.Equal(1, grid.Rows.Count);
+                Assert.Equal("first", grid.Rows[0].Cells["Name"].Value);
+            }
+        }
+
+        [Fact]
         public void CancelledUpdatesAndDeletes_LeaveTheRows()
         {
             UltraDataSource source = new UltraDataSource();
