@@ -265,10 +265,10 @@ Public Class PortAvailableBySwitchAndSite
         Dim portDS As DataSet = MyBase.DoList_WithSearch(modState, swSg)
 
 
-        ' The table lists the PortGroupGUID of every cross-connect that has one. The view is
+        ' The table lists the DedicatedPortGUID of every cross-connect that has one. The view is
         ' sorted on that column because DataView.Find searches the sort key.
         Dim ddt = GetDedicatedPlantPorts(locationGUID)
-        Dim dv As New DataView(ddt, "", CrossConnect.Fields.PortGroupGUID.ToString, DataViewRowState.CurrentRows)
+        Dim dv As New DataView(ddt, "", CrossConnect.Fields.DedicatedPortGUID.ToString, DataViewRowState.CurrentRows)
 
         ' Clone copies the columns only, so the loop decides which rows this table gets.
         Dim dPT As DataTable = portDS.Tables(0).Clone
@@ -294,16 +294,16 @@ Public Class PortAvailableBySwitchAndSite
     End Sub
 
     ''' <summary>
-    ''' Returns one column. Rows with a null PortGroupGUID are excluded, and repeated values are
+    ''' Returns one column. Rows with a null DedicatedPortGUID are excluded, and repeated values are
     ''' kept.
     ''' </summary>
     Private Function GetDedicatedPlantPorts(ByVal pgGuid As Guid) As DataTable
         Dim daoHelper As New DAOHelper
         Dim builder As New DAOHelper.DAOCommandBuilder(daoHelper)
-        builder.AddRawSQLText("SELECT " & CrossConnect.Fields.PortGroupGUID.ToString)
+        builder.AddRawSQLText("SELECT " & CrossConnect.Fields.DedicatedPortGUID.ToString)
         builder.AddRawSQLText(" FROM CrossConnect")
         builder.AddWhereClause()
-        builder.AddSQLNullExpression(CrossConnect.Fields.PortGroupGUID.ToString, "is not")
+        builder.AddSQLNullExpression(CrossConnect.Fields.DedicatedPortGUID.ToString, "is not")
 
         Dim cmd As DbCommand = builder.BuildDbCommand(True)
         Dim ds As DataSet = daoHelper.DB.ExecuteDataSet(cmd)

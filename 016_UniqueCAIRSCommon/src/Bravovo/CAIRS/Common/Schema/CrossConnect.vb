@@ -394,7 +394,6 @@ Namespace Global.Unique.CAIRS.Common.Schema
             Neutral
             DedicatedPlant
             PortGUID
-            PortGroupGUID
             BlockCableCo
             CrossConnectIdentifier
             CrossConnectGUID
