@@ -35,11 +35,11 @@ Public Class SwitchSoftwareLoad
     End Function
 
     Protected Overrides Sub DoList(ByVal p_modelState As Utilities.ModelState)
-        ' With "GUID" present, only that switch's loads are listed. Otherwise the base list runs
-        ' with no switch filter.
+        ' With "GUID" present, only the load with that GUID is listed. Otherwise the base list runs
+        ' with no filter.
         If p_modelState.HashTable.Contains("GUID") Then
             Dim srch As New Unique.Utilities.Search.Group(Unique.Utilities.Search.SearchOperator.[And])
-            srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.SwitchSoftwareLoad.Fields.SSLSWGUID.ToString(), "=", p_modelState.HashTable.Item("GUID"), System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
+            srch.AddItemToSearch(New Unique.Utilities.Search.Item(Common.Schema.SwitchSoftwareLoad.Fields.GUID.ToString(), "=", p_modelState.HashTable.Item("GUID"), System.Data.DbType.Guid, "", Unique.Utilities.Search.SimpleSqlFunctionType.None))
 
             Dim ds As System.Data.DataSet = MyBase.DoList_WithSearch(p_modelState, srch)
             ' Hashtable.Add throws if "DataSet" is already present.

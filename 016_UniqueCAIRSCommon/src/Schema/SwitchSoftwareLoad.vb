@@ -119,7 +119,6 @@ Partial Public Class SwitchSoftwareLoad
         Switch_Type
         Software_Load
         SSL_Type
-        SSLSWGUID
     End Enum
 
     ''' <summary>
