@@ -159,7 +159,7 @@ Public Class CallRecordList
 
 
         oBuilder.AddRawSQLText("Select ")
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Phone_Number, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.Extension, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CostTypeID, False))
         oBuilder.AddCommaToSQLText()
@@ -171,7 +171,7 @@ Public Class CallRecordList
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.StateProvinceCode, False))
         oBuilder.AddCommaToSQLText()
-        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.BilledAt, False))
+        oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.CallBilledDate, False))
         oBuilder.AddCommaToSQLText()
         oBuilder.AddRawSQLText(schCallRecord.Fn(View.CallRecordList.Fields.FunctionalityGUID, False))
         oBuilder.AddCommaToSQLText()
@@ -203,7 +203,7 @@ Public Class CallRecordList
 
 
         oBuilder.AddRawSQLText(" WHERE ")
-        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.Phone_Number, False), _
+        oBuilder.AddSQLExpression(schCallRecord.Fn(View.CallRecordList.Fields.Extension, False), _
                                   "=", _
                                   phoneNumber, _
                                   DbType.String)
