@@ -115,6 +115,17 @@ namespace Infragistics.Win.UltraWinGrid
                 if (!userAdding && CurrentCell == null && rowIndex >= 0 && rowIndex == NewRowIndex && DataSource != null && BindingContext?[DataSource, DataMember].Count > rowIndex) return false;
                 return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
             }
+
+            // Mono's text cell hands empty text to a number column's converter, which throws (and the failed commit ends the
+            // row's edit, marking it changed): empty text is the empty value, as the control takes it.
+            protected override void OnColumnAdded(DataGridViewColumnEventArgs e) { if (e.Column.CellTemplate?.GetType() == typeof(DataGridViewTextBoxCell)) e.Column.CellTemplate = new TextCell(); base.OnColumnAdded(e); }
+            private sealed class TextCell : DataGridViewTextBoxCell
+            {
+                public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+                {
+                    return "".Equals(formattedValue) && ValueType != typeof(string) ? cellStyle.DataSourceNullValue : base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+                }
+            }
         }
 
         private MouseEventArgs Translate(MouseEventArgs e)
