@@ -616,7 +616,8 @@ namespace Infragistics.Win.UltraWinGrid
             unchangedCommit = null;
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || !grid.IsCurrentCellInEditMode) return;
             DataGridViewCell cell = grid.Rows[e.RowIndex].Cells[e.ColumnIndex];
-            if (cell != editCell || !Equals(cell.EditedFormattedValue, editText)) return;
+            // A check box's edit starts unchecked where the value is empty: it changes the cell only when the user toggled it.
+            if (cell != editCell || !(cell is DataGridViewCheckBoxCell box ? !box.EditingCellValueChanged : Equals(cell.EditedFormattedValue, editText))) return;
             unchangedCommit = cell;
             unchangedRow = (cell.OwningRow.DataBoundItem as System.Data.DataRowView)?.Row;
             unchangedValue = cell.Value;

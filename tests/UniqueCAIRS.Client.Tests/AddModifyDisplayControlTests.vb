@@ -103,10 +103,11 @@ Public Class AddModifyDisplayControlTests
 
     <Fact>
     Public Sub ARecordShownInAWindowIsChangedOnlyByTheUsersEdit()
-        ' A logged exception's time, shown without its seconds (Frm_TabServiceExceptionLogDetailsGenMenu); an empty sort position.
+        ' A logged exception's time, shown without its seconds (Frm_TabServiceExceptionLogDetailsGenMenu); an empty sort position and flag.
         Dim ds As DataSet = NewRecord()
         ds.Tables(0).Columns.Add("Date_Time", GetType(Date))
         ds.Tables(0).Columns.Add("Sort_Position", GetType(Integer))
+        ds.Tables(0).Columns.Add("Inactive", GetType(Boolean))
         ds.Tables(0).Rows(0)("Date_Time") = New Date(2024, 1, 2, 9, 30, 15)
         ds.AcceptChanges()
         Using f As New Form, amc As New CAIRS.AddModifyDisplayControl With {.Dock = DockStyle.Fill}, other As New TextBox With {.Dock = DockStyle.Top}
@@ -119,6 +120,7 @@ Public Class AddModifyDisplayControlTests
             view.Focus()
             view.CurrentCell = view.Rows(0).Cells("Date_Time")
             view.CurrentCell = view.Rows(0).Cells("Sort_Position")
+            view.CurrentCell = view.Rows(0).Cells("Inactive")
             other.Focus()
             Application.DoEvents()
             Assert.False(amc.HasChanges)
