@@ -80,6 +80,31 @@ DO $$ BEGIN
     CREATE OPERATOR = (LEFTARG = citext, RIGHTARG = integer, FUNCTION = sys.tds_str_int_eq);
   END IF;
 END $$;
+CREATE OR REPLACE FUNCTION sys.tds_str_int_eq(text, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1::integer = $2';
+CREATE OR REPLACE FUNCTION sys.tds_str_int_ne(text, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1::integer <> $2';
+CREATE OR REPLACE FUNCTION sys.tds_str_int_ne(citext, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1::text::integer <> $2';
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '=' AND oprleft = 'text'::regtype AND oprright = 'integer'::regtype) THEN
+    CREATE OPERATOR = (LEFTARG = text, RIGHTARG = integer, FUNCTION = sys.tds_str_int_eq);
+    CREATE OPERATOR <> (LEFTARG = text, RIGHTARG = integer, FUNCTION = sys.tds_str_int_ne);
+    CREATE OPERATOR <> (LEFTARG = citext, RIGHTARG = integer, FUNCTION = sys.tds_str_int_ne);
+  END IF;
+END $$;
+-- a string compared with a bit: SQL Server converts the string ('true', 'false' or a number)
+CREATE OR REPLACE FUNCTION sys.tds_str_bit(text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS
+  $f$ SELECT CASE lower(trim($1)) WHEN 'true' THEN true WHEN 'false' THEN false ELSE trim($1)::numeric <> 0 END $f$;
+CREATE OR REPLACE FUNCTION sys.tds_str_bit_eq(text, boolean) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT sys.tds_str_bit($1) = $2';
+CREATE OR REPLACE FUNCTION sys.tds_str_bit_ne(text, boolean) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT sys.tds_str_bit($1) <> $2';
+CREATE OR REPLACE FUNCTION sys.tds_str_bit_eq(citext, boolean) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT sys.tds_str_bit($1::text) = $2';
+CREATE OR REPLACE FUNCTION sys.tds_str_bit_ne(citext, boolean) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT sys.tds_str_bit($1::text) <> $2';
+DO $$ BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '=' AND oprleft = 'text'::regtype AND oprright = 'boolean'::regtype) THEN
+    CREATE OPERATOR = (LEFTARG = text, RIGHTARG = boolean, FUNCTION = sys.tds_str_bit_eq);
+    CREATE OPERATOR <> (LEFTARG = text, RIGHTARG = boolean, FUNCTION = sys.tds_str_bit_ne);
+    CREATE OPERATOR = (LEFTARG = citext, RIGHTARG = boolean, FUNCTION = sys.tds_str_bit_eq);
+    CREATE OPERATOR <> (LEFTARG = citext, RIGHTARG = boolean, FUNCTION = sys.tds_str_bit_ne);
+  END IF;
+END $$;
 -- a uniqueidentifier compared with a string: SQL Server converts the string
 DO $$ BEGIN
   IF NOT EXISTS (SELECT 1 FROM pg_cast WHERE castsource = 'citext'::regtype AND casttarget = 'uuid'::regtype) THEN
@@ -298,6 +323,21 @@ CREATE OR REPLACE FUNCTION sys.tds_style(timestamp, integer) RETURNS citext LANG
     WHEN 121 THEN to_char($1, 'YYYY-MM-DD HH24:MI:SS.MS') WHEN 21 THEN to_char($1, 'YYYY-MM-DD HH24:MI:SS.MS') WHEN 126 THEN to_char($1, 'YYYY-MM-DD"T"HH24:MI:SS.MS')
     WHEN 106 THEN to_char($1, 'DD Mon YYYY') WHEN 107 THEN to_char($1, 'Mon DD, YYYY')
     ELSE to_char($1, 'Mon FMDD YYYY FMHH12:MIAM') END)::citext $$;
+-- a datetime or a number LIKE a pattern: SQL Server converts it to a string first (a datetime in style 0, 'Dec 16 2026 1:05AM')
+CREATE OR REPLACE FUNCTION sys.tds_like(timestamp, text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT sys.tds_style($1, 0) ~~ $2::citext';
+CREATE OR REPLACE FUNCTION sys.tds_notlike(timestamp, text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT NOT sys.tds_like($1, $2)';
+DO $$ DECLARE t text; BEGIN
+  FOREACH t IN ARRAY ARRAY['timestamp', 'integer', 'bigint', 'numeric', 'double precision'] LOOP
+    IF t <> 'timestamp' THEN
+      EXECUTE format('CREATE OR REPLACE FUNCTION sys.tds_like(%s, text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS ''SELECT $1::text::citext ~~ $2::citext''', t);
+      EXECUTE format('CREATE OR REPLACE FUNCTION sys.tds_notlike(%s, text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS ''SELECT NOT sys.tds_like($1, $2)''', t);
+    END IF;
+    IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '~~' AND oprleft = t::regtype AND oprright = 'text'::regtype) THEN
+      EXECUTE format('CREATE OPERATOR ~~ (LEFTARG = %s, RIGHTARG = text, FUNCTION = sys.tds_like)', t);
+      EXECUTE format('CREATE OPERATOR !~~ (LEFTARG = %s, RIGHTARG = text, FUNCTION = sys.tds_notlike)', t);
+    END IF;
+  END LOOP;
+END $$;
 -- after SET IDENTITY_INSERT ... OFF the identity goes on from the highest value, as on SQL Server
 CREATE OR REPLACE FUNCTION sys.tds_reseed(text) RETURNS void LANGUAGE plpgsql AS $$
 DECLARE col text; m bigint;

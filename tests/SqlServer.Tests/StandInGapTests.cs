@@ -90,5 +90,27 @@ namespace SqlServer.Tests
             }
             Assert.Equal((byte)4, Scalar("SELECT Current_Status FROM OrderState"));
         }
+
+        [Fact]
+        public void ADatetimeOrANumberLikeAPattern()
+        {
+            _db.Execute("CREATE TABLE CallCharge (Call_Date datetime NULL, Cost money NULL)");
+            _db.Execute("INSERT INTO CallCharge VALUES ('2026-12-16 01:05', 12.55)");
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM CallCharge WHERE Call_Date LIKE @p AND Cost LIKE '%55%'", new SqlParameter("@p", "%dec 16%")));
+        }
+
+        [Fact]
+        public void AStringNotEqualToAnInt()
+        {
+            _db.Execute("CREATE VIEW NumberState AS SELECT CASE WHEN 1 = 1 THEN '3' END AS Status");
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM NumberState WHERE Status <> @p", new SqlParameter("@p", 2)));
+        }
+
+        [Fact]
+        public void AStringComparedWithABit()
+        {
+            _db.Execute("CREATE VIEW PortState AS SELECT CASE WHEN 1 = 1 THEN 'False' END AS Reserved");
+            Assert.Equal(1, Scalar("SELECT COUNT(*) FROM PortState WHERE Reserved = @p", new SqlParameter("@p", false)));
+        }
     }
 }
