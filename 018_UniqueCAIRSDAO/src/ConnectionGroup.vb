@@ -118,7 +118,7 @@ Public Class ConnectionGroup
     sb.Append(",")
     sb.Append(Schema.View.BuildingCableService.Fields.Connection_Name.ToString)
 
-    Dim columnstoDisplay As String = Schema.View.BuildingCableService.Fields.ServiceCount.ToString
+    Dim columnstoDisplay As String = Schema.View.BuildingCableService.Fields.ConnectionGUID.ToString
 
     DoList(p_modelState, "ConnectionGroup.List.ByBuildingService", columnstoDisplay, sb.ToString)
   End Sub
