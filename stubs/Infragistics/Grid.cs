@@ -108,8 +108,10 @@ namespace Infragistics.Win.UltraWinGrid
         {
             // Mono's CurrencyManager moves to a list's first row before it raises ListChanged, while the grid still shows only its
             // add row there (and no current cell, the user not adding): made current, that add row would add a second row to the list.
+            // A user entering the add row: Mono's grid drops that row with the current cell on it, which cancels the add it has begun, so
+            // the bound row that takes its place is taken for a new add row and adds another row: the current cell leaves it first.
             private bool userAdding;
-            protected override void OnUserAddedRow(DataGridViewRowEventArgs e) { userAdding = true; try { base.OnUserAddedRow(e); } finally { userAdding = false; } }
+            protected override void OnUserAddedRow(DataGridViewRowEventArgs e) { userAdding = true; try { if (DataSource != null) base.SetCurrentCellAddressCore(-1, -1, true, false, false); base.OnUserAddedRow(e); } finally { userAdding = false; } }
             protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
             {
                 if (!userAdding && CurrentCell == null && rowIndex >= 0 && rowIndex == NewRowIndex && DataSource != null && BindingContext?[DataSource, DataMember].Count > rowIndex) return false;
@@ -456,7 +458,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 cm.AddNew();
                 cm.EndCurrentEdit();
-                DataGridViewRow last = DataRows.LastOrDefault();
+                DataGridViewRow last = grid.Rows.Cast<DataGridViewRow>().LastOrDefault(r => r.DataBoundItem == cm.Current); // a row being added is Mono's new row
                 UltraGridRow row = WrapRow(last);
                 row?.Activate();
                 return row;

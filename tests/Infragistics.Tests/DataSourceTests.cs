@@ -56,6 +56,27 @@ namespace Infragistics.Tests
         }
 
         [Fact]
+        public void AUserEnteringTheAddRow_AddsOneRow_AndAddNewAfterIt_OneMore()
+        {
+            using (Form form = new Form())
+            {
+                UltraDataSource source = new UltraDataSource();
+                source.Band.Columns.Add("Name", typeof(string));
+                UltraGrid grid = new UltraGrid();
+                form.Controls.Add(grid);
+                grid.DataSource = source;
+                grid.DisplayLayout.Override.AllowAddNew = AllowAddNew.TemplateOnBottom;
+                form.Show();
+
+                DataGridView view = grid.GridView;
+                view.CurrentCell = view.Rows[view.NewRowIndex].Cells[0];
+                Assert.Equal(1, source.Rows.Count);
+                grid.DisplayLayout.Bands[0].AddNew();
+                Assert.Equal(2, source.Rows.Count);
+            }
+        }
+
+        [Fact]
         public void CancelledUpdatesAndDeletes_LeaveTheRows()
         {
             UltraDataSource source = new UltraDataSource();
