@@ -48,7 +48,7 @@ Public Class FrmCustomFieldDetails
 
         ' Assumes the display table holds at least one row. Only drop-down fields show the values
         ' grid; other types hide it.
-        If CType(amcDetails.DisplayTable.Rows(0)(WorkFlowCustomField.Fields.DataTypeId), Integer) = WorkFlowCustomField.Type.Dropdown Then
+        If CType(amcDetails.DisplayTable.Rows(0)(WorkFlowCustomField.Fields.Field_Type.ToString), Integer) = WorkFlowCustomField.Type.Dropdown Then
             Me.GridControl1.Visible = True
             Me.GridSearchControl1.Visible = True
             ' Each call builds a new controller and replaces any earlier one, so TreeController is
@@ -121,7 +121,7 @@ Public Class FrmCustomFieldDetails
 
     Private Sub AfterCellDataUpdated(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles MyBase.GridAfterCellUpdate
         'the datatypeid is edited in the amc. 
-        If e.Cell.Column.ToString = WorkFlowCustomField.Fields.DataTypeId.ToString Then
+        If e.Cell.Column.ToString = WorkFlowCustomField.Fields.Field_Type.ToString Then
             ' Changing the type to drop-down reloads the details, which creates the values grid
             ' for this record.
             If CType(e.Cell.Value.ToString, Integer) = WorkFlowCustomField.Type.Dropdown Then
@@ -139,10 +139,10 @@ Public Class FrmCustomFieldDetails
 	''' <remarks></remarks>
 	Private Sub m_treeController_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeController.AfterRowAdded
         ' Links the new value to the field being edited.
-        e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowCustomDropDownValues.Fields.CustomFieldId.ToString, m_recGUID)
+        e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowCustomDropDownValues.Fields.CustomField_GUID.ToString, m_recGUID)
         Dim count As Integer = m_treeController.m_ultraGridControl.Rows.Count
         ' The display order is the grid's row count plus one, so with 3 rows the new value gets 4.
-        e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowCustomDropDownValues.Fields.DisplayOrder.ToString, count + 1)
+        e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowCustomDropDownValues.Fields.SortOrder.ToString, count + 1)
 
     End Sub
 
