@@ -178,7 +178,7 @@ Public Class Frm_SwitchSyncRecurrence
 
         ' Initial best time of day
         nextDateTime = datRange.Value.Date + datAppointment.Value.TimeOfDay
-        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime, False)) = nextDateTime
+        dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.StartDateTime, False)) = nextDateTime
         ' RecurrenceType is 0 for daily, 1 for weekly and 2 for monthly. LoadModToForm reads the
         ' same codes back.
         dsScheduleData.Tables(ssSchedule.TableName).Rows(m_ScheduleRow).Item(ssSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval, False)) = recurrenceType

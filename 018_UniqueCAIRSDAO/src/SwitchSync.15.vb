@@ -415,7 +415,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncSchedule.Fields.NextDateTime, False), "<", Now, DbType.Date)
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
-	'builds a query to return all schedules on a switch, ordered by hour
+	'builds a query to return all schedules on a switch, ordered by start time
 	Private Function GetMissingSyncScheduleTypesCommand(ByVal doHelper As DAOHelper) As DbCommand
 		Dim schema As New SwitchSyncSchedule
 		Dim commandBuilder As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(doHelper)
@@ -424,7 +424,7 @@ Partial Public Class SwitchSync
 		commandBuilder.AddRawSQLText(" WHERE ")
 		' Reads m_SwitchGUID rather than a parameter, so it must be set before this is called.
 		commandBuilder.AddSQLExpression(schema.Fn(SwitchSyncSchedule.Fields.SwitchGUID, False), "=", m_SwitchGUID, DbType.Guid)
-		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(SwitchSyncSchedule.Fields.hour, False))
+		commandBuilder.AddRawSQLText(" ORDER BY " & schema.Fn(SwitchSyncSchedule.Fields.StartDateTime, False))
 		Return commandBuilder.BuildDbCommand(True)
 	End Function
 

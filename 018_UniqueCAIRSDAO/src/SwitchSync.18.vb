@@ -102,11 +102,11 @@ Partial Public Class SwitchSync
         Dim intervalType As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.RecurrenceInterval))
         Dim scheduleStartDate As DateTime = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.StartDateTime))
         Dim lastRunDate As DateTime
-        ' A schedule that has never run counts from ScheduleStartDate.
-        If dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.LastRun)) Is DBNull.Value Then
+        ' The last run is the next run time that came due; a schedule without one (never set or removed) counts from ScheduleStartDate.
+        If dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime)) Is DBNull.Value Then
             lastRunDate = scheduleStartDate
         Else
-            lastRunDate = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.LastRun))
+            lastRunDate = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.NextDateTime))
         End If
 
         Dim useThisDate As DateTime
@@ -131,8 +131,8 @@ Partial Public Class SwitchSync
     Private Function CalculateNextRunTime_Daily(ByVal dr As DataRow, ByVal useThisDate As DateTime) As DateTime
 
         Dim switchSyncSchedule As New SwitchSyncSchedule
-        Dim interval As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyInterval))
-        Dim intervalDatePart As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyDayIntervalDatePart))
+        Dim interval As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount))
+        Dim intervalDatePart As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyInterval))
 
         If intervalDatePart = 0 Then 'Every X day(s)
             ' Uses <= so the result is strictly later than Now, with the time of day kept.
@@ -171,7 +171,7 @@ Partial Public Class SwitchSync
     Private Function CalculateNextRunTime_Weekly(ByVal dr As DataRow, ByVal useThisDate As DateTime) As DateTime
 
         Dim switchSyncSchedule As New SwitchSyncSchedule
-        Dim weekInterval As Integer = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.WeekInterval))
+        Dim weekInterval As Integer = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount))
 
         Dim onSunday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Sunday))
         Dim onMonday As Boolean = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.Monday))
@@ -264,8 +264,8 @@ Partial Public Class SwitchSync
     Private Function CalculateNextRunTime_Monthly(ByVal dr As DataRow, ByVal useThisDate As DateTime) As DateTime
 
         Dim switchSyncSchedule As New SwitchSyncSchedule
-        Dim monthInterval As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthInterval))
-        Dim monthlyPartType As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthlyPartType))
+        Dim monthInterval As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.DailyWeeklyMonthlyCount))
+        Dim monthlyPartType As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthInterval))
 
         ' A MonthlyPartType other than 0 or 1 returns useThisDate unchanged.
         If monthlyPartType = 0 Then 'Day of every X month(s)
@@ -308,7 +308,7 @@ Partial Public Class SwitchSync
             Loop
         ElseIf monthlyPartType = 1 Then 'Day interval
             Dim weekOfMonth As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekOrder))
-            Dim monthlyPartTypeDayIntervals As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthlyPartTypeDayIntervals))
+            Dim monthlyPartTypeDayIntervals As Byte = dr(switchSyncSchedule.Fn(SwitchSyncSchedule.Fields.MonthTheWeekDayType))
             ' Each pass finds the chosen day in the month of useThisDate, keeping its time of
             ' day. A result still before Now moves MonthInterval months on and is found again
             ' in that month. MonthlyPartTypeDayIntervals above 9 leave the day as it is and

@@ -38,12 +38,6 @@ Partial Public Class SwitchSyncSchedule
         MonthDayNumber
         MonthTheWeekOrder
         MonthTheWeekDayType
-        DailyDayIntervalDatePart
-        LastRun
-        MonthlyPartType
-        MonthlyPartTypeDayIntervals
-        WeekInterval
-        hour
     End Enum
 
     Public ReadOnly Property TableName As String Implements IClsDataDefinition.TableOrViewName
@@ -82,12 +76,6 @@ Partial Public Class SwitchSyncSchedule
         m_DbFields.Add(New DBField(TableName, Fields.MonthDayNumber.ToString, True, GetType(Byte), , , , , , "This holds the value of how often the sync runs on a monthly schedule", , , , , ))
         m_DbFields.Add(New DBField(TableName, Fields.MonthTheWeekOrder.ToString, True, GetType(Byte), , , , , , "This holds the value of which week this Monthly report runs on, ie. First, Second", , , , , ))
         m_DbFields.Add(New DBField(TableName, Fields.MonthTheWeekDayType.ToString, True, GetType(Byte), , , , , , "This holds the day of the week enum this Monthly report runs on", , , , , ))
-        m_DbFields.Add(New DBField(TableName, Fields.DailyDayIntervalDatePart.ToString, False, GetType(Byte), , , , , , "The date part of the daily interval."))
-        m_DbFields.Add(New DBField(TableName, Fields.LastRun.ToString, False, GetType(DateTime), , , , , , "The date and time the schedule last ran."))
-        m_DbFields.Add(New DBField(TableName, Fields.MonthlyPartType.ToString, False, GetType(Byte), , , , , , "The part type of a monthly schedule."))
-        m_DbFields.Add(New DBField(TableName, Fields.MonthlyPartTypeDayIntervals.ToString, False, GetType(Byte), , , , , , "The day intervals of a monthly part type."))
-        m_DbFields.Add(New DBField(TableName, Fields.WeekInterval.ToString, False, GetType(Integer), , , , , , "The number of weeks between runs."))
-        m_DbFields.Add(New DBField(TableName, Fields.hour.ToString, False, GetType(Byte), , , , , , "The hour the schedule runs."))
         Return m_DbFields
     End Function
     Public ReadOnly Property DBFields As DBFieldCollection Implements IClsDataDefinition.DataFields
