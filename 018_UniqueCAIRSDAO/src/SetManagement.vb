@@ -29,6 +29,32 @@ Public Class SetManagement
     End Function
 
     ''' <summary>
+    ''' The keys of Actions.SetManagement beyond the basic ones; any other key goes to SetMain.
+    ''' </summary>
+    Protected Overrides Sub ManageCustomActionKey(ByVal p_modelState As Utilities.ModelState)
+        Select Case p_modelState.ActionKey
+            Case Actions.SetManagement.GetConfigurationType
+                DoGetConfigurationType(p_modelState)
+            Case Actions.SetManagement.GetSetManagementList
+                DoGetSetManagementList(p_modelState)
+            Case Actions.SetManagement.GetButtonsBySetGUID
+                DoGetButtonsBySetGUID(p_modelState)
+            Case Actions.SetManagement.GetConnectivityBySetGUID
+                Connectivity.GetConnectivityByRecordInModel(p_modelState, m_UserPrivs, Schema.Assignment.Fields.SetGUID)
+            Case Actions.SetManagement.GetButtonNumberFromDirLine
+                DoGetButtonNumberFromDirLine(p_modelState)
+            Case Actions.SetManagement.ListCallPickupGroup
+                DoList(p_modelState, New Display.Keys.ConfiguredSetByCallPickupGroup.DisplayList, True)
+            Case Actions.SetManagement.ListSimpleMisc
+                DoList(p_modelState, New Display.Keys.SetManagement.DisplayListSimpleMisc, True)
+            Case Actions.SetManagement.GetUnassignedSets
+                DoGetUnassignedSets(p_modelState)
+            Case Else
+                MyBase.ManageCustomActionKey(p_modelState)
+        End Select
+    End Sub
+
+    ''' <summary>
     ''' Needs the set's GUID under "GUID". Puts the whole set (every table SetLoader reads) into the
     ''' model state's "DataSet", with the set's assignment properties.
     ''' </summary>

@@ -130,15 +130,14 @@ Partial Public Class Keys
         End Class
 
         ''' <summary>
-        ''' Simple list over the ConfiguredSetsLocationMisc view. It returns the List key with a
-        ''' different schema type than DisplayList.
+        ''' Simple list over the ConfiguredSetsLocationMisc view.
         ''' </summary>
         Public Class DisplayListSimpleMisc
             Inherits DisplayItemBase(Of Schema.View.ConfiguredSetsLocationMisc)
 
             Public Overrides ReadOnly Property DisplayKey() As String
                 Get
-                    Return List
+                    Return ListSimpleMisc
                 End Get
             End Property
 
