@@ -21,10 +21,14 @@ Public Class SpeedDialGroup
     End Function
 
     Protected Overrides Sub DoDelete(p_ModelState As Unique.Utilities.ModelState)
+        Transaction = p_ModelState.HashTable("DBTransaction")
+        Connection = p_ModelState.HashTable("DBConnection")
         MyBase.DoDelete(p_ModelState)
     End Sub
 
     Protected Overrides Sub DoInsert(ByVal p_modelState As Unique.Utilities.ModelState)
+        Transaction = p_modelState.HashTable("DBTransaction")
+        Connection = p_modelState.HashTable("DBConnection")
         MyBase.DoInsert(p_modelState)
     End Sub
 
@@ -39,6 +43,8 @@ Public Class SpeedDialGroup
     End Sub
 
     Protected Overrides Sub DoUpdate(p_modelState As Utilities.ModelState)
+        Transaction = p_modelState.HashTable("DBTransaction")
+        Connection = p_modelState.HashTable("DBConnection")
         MyBase.DoUpdate(p_modelState)
     End Sub
 

@@ -37,10 +37,14 @@ Public Class SpeedDialGroupMember
     End Function
 
     Protected Overrides Sub DoDelete(ByVal p_ModelState As Utilities.ModelState)
+        Transaction = p_ModelState.HashTable("DBTransaction")
+        Connection = p_ModelState.HashTable("DBConnection")
         MyBase.DoDelete(p_ModelState)
     End Sub
 
     Protected Overrides Sub DoInsert(ByVal p_modelState As Utilities.ModelState)
+        Transaction = p_modelState.HashTable("DBTransaction")
+        Connection = p_modelState.HashTable("DBConnection")
         MyBase.DoInsert(p_modelState)
     End Sub
 
@@ -60,6 +64,8 @@ Public Class SpeedDialGroupMember
     ''' Always passes True for allowAnyChange.
     ''' </summary>
     Protected Overrides Sub DoUpdate(ByVal p_modelState As Utilities.ModelState)
+        Transaction = p_modelState.HashTable("DBTransaction")
+        Connection = p_modelState.HashTable("DBConnection")
         MyBase.DoUpdate_UpdateData(p_modelState, True)
     End Sub
 #End Region
