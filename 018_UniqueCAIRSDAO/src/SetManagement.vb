@@ -49,6 +49,12 @@ Public Class SetManagement
                 DoList(p_modelState, New Display.Keys.SetManagement.DisplayListSimpleMisc, True)
             Case Actions.SetManagement.GetUnassignedSets
                 DoGetUnassignedSets(p_modelState)
+            Case Actions.SetManagement.InsertBeginImport
+                DoInsertBeginImport(p_modelState)
+            Case Actions.SetManagement.InsertImport
+                DoInsertImport(p_modelState, False)
+            Case Actions.SetManagement.InsertImportSharedPort
+                DoInsertImport(p_modelState, True)
             Case Else
                 MyBase.ManageCustomActionKey(p_modelState)
         End Select
