@@ -43,6 +43,8 @@ Public Class SetManagement
                 Connectivity.GetConnectivityByRecordInModel(p_modelState, m_UserPrivs, Schema.Assignment.Fields.SetGUID)
             Case Actions.SetManagement.GetButtonNumberFromDirLine
                 DoGetButtonNumberFromDirLine(p_modelState)
+            Case Actions.SetManagement.GetScriptParams
+                DoGetScriptParams(p_modelState)
             Case Actions.SetManagement.ListCallPickupGroup
                 DoList(p_modelState, New Display.Keys.ConfiguredSetByCallPickupGroup.DisplayList, True)
             Case Actions.SetManagement.ListSimpleMisc
