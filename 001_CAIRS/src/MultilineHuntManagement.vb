@@ -107,6 +107,7 @@ Public Class MultilineHuntManagement
                 mdr(shggm.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID, False)) = hgr(shgg.Fn(SwitchHuntGroup.Fields.GUID, False))
                 mdr(shggm.Fn(SwitchHuntGroupMember.Fields.Position, False)) = -1
                 mdr(shggm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
+                mdr(shggm.Fn(SwitchHuntGroupMember.Fields.Member, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
                 Me.MemberData.Tables(shggm.TableName).Rows.Add(mdr)
                 ' Assigned only after Rows.Add. member_ColumnChanged ignores detached rows, so
                 ' this second assignment raises ColumnChanged on the attached row and pushes the
@@ -258,19 +259,21 @@ Public Class MultilineHuntManagement
             If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                 Dim shg As New SwitchHuntGroup
                 Dim shgr As DataRow = PilotData.Tables(shg.TableName).Rows(0)
-                ' Switch and pilot button GUIDs are copied from the set only when they differ, so
+                ' Switch and pilot line GUIDs are copied from the set only when they differ, so
                 ' an unchanged row is not marked modified.
                 If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgr(shg.Fn(SwitchHuntGroup.Fields.SwitchGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGuid, DataRowVersion.Current)) Then
                     shgr(shg.Fn(SwitchHuntGroup.Fields.SwitchGUID, False)) = Me.confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGuid, DataRowVersion.Current)
                 End If
-                If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgr(shg.Fn(SwitchHuntGroup.Fields.Pilot_Member, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
-                    shgr(shg.Fn(SwitchHuntGroup.Fields.Pilot_Member, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
+                If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgr(shg.Fn(SwitchHuntGroup.Fields.Pilot_Member, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
+                    shgr(shg.Fn(SwitchHuntGroup.Fields.Pilot_Member, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
                 End If
             End If
             Dim shgmr As DataRow = Me.MemberData.Tables(shgm.TableName).Rows(0)
             If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
                 shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
             End If
+            ' The member is the set's primary directory line (the hunt group data object and the views read it so).
+            If IsGuidValueEmpty(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.Member, False))) Then shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.Member, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
             If Me._isNew Then
                 If confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                     Me.PilotMs.ActionKey = "HuntGroup.INSERT"

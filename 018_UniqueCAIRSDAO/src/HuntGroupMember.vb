@@ -53,6 +53,8 @@ Public Class HuntGroupMember
            Dim numbers As New Search.Group(Search.SearchOperator.[OR])
            If p_modelState.HashTable.ContainsKey("GUID") Then
                numbers.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchHuntGroupMember.Fields.Member.ToString, "=", p_modelState.HashTable.Item("GUID"), DbType.Guid))
+               ' The set window (MultilineHuntManagement.Load) looks its member up by the set's button.
+               numbers.AddItemToSearch(New Utilities.Search.Item(Schema.SwitchHuntGroupMember.Fields.SetButtonGUID.ToString, "=", p_modelState.HashTable.Item("GUID"), DbType.Guid))
                Dim dbh = New DisplayBuilderHelper
                Dim ds = dbh.BuildDisplayDataByUserPrivileges("HuntGroupMember.Select", m_UserPrivs, numbers)
                p_modelState.HashTable.Item("DataSet") = ds
