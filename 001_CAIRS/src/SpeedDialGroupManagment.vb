@@ -115,13 +115,13 @@ Public Class SpeedDialGroupManagment
         confSet.UpdateAsyncProcessesRunning(-1)
         Group = e.GetValueFromHash(Of DataSet)("DataSet")
         GroupMs = e
-        ' Handlers run before the device and button keys are written into the row below.
+        ' Handlers run before the switch and the set's line are written into the row below.
         RaiseEvent GroupLoaded(s, EventArgs.Empty)
 
         ' Assumes the group table holds at least one row; only row 0 is used.
         dr = Group.Tables(SpdGrpSchema.TableName).Rows(0)
-        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DevGuidFK, False)) = confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.Guid, DataRowVersion.Current)
-        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.MapButtonFK, False)) = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.Guid, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, 0, DataRowVersion.Current)
+        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.SwitchGUID, False)) = confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current)
+        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DirectoryLineGUID, False)) = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, 0, DataRowVersion.Current)
         dr = Nothing
 
         ' Members load only after the group, because the member select needs the group guid.
@@ -226,12 +226,12 @@ Public Class SpeedDialGroupManagment
     Public Sub Load()
         Dim ms As Unique.Utilities.ModelState
 
-        ' A new set starts an insert; an existing one selects the group by its number button guid.
+        ' A new set starts an insert; an existing one selects the group by its number button's directory line.
         If confSet.IsNew = True Then
             ms = New Unique.Utilities.ModelState("SpeedDialGroup.INSERT.BEGIN")
         Else
             ms = New Unique.Utilities.ModelState("SpeedDialGroup.SELECT")
-            ms.HashTable.Item("GUID") = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.Guid, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, 0, DataRowVersion.Current)
+            ms.HashTable.Item("GUID") = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, 0, DataRowVersion.Current)
         End If
         ms.SecurityActionKey = "SpeedDialGroupManagement.SELECT"
         WinController.TransferControlAsync(ms, AddressOf SpdGrpLoaded)
