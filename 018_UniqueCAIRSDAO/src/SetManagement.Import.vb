@@ -11,11 +11,7 @@ Partial Public Class SetManagement
     Private Sub DoInsertBeginImport(ByVal p_modelState As ModelState)
         Dim ds As DataSet = BuildEmptySetDataSet(p_modelState, Display.Keys.SetMain.Import)
         For Each displayKey As String In {"HuntGroup.InsertUpdate", "HuntGroupMember.InsertUpdate"}
-            Dim helper As New DisplayBuilderHelper(p_modelState, Nothing, Nothing, Nothing)
-            Dim part As DataSet = helper.BuildDisplaySchemaByUserPrivileges(p_modelState, displayKey, m_UserPrivs, Nothing)
-            For Each dt As DataTable In part.Tables
-                If Not ds.Tables.Contains(dt.TableName) Then ds.Tables.Add(dt.Copy)
-            Next
+            AddDisplayTables(ds, New ModelState(p_modelState.ActionKey), displayKey)
         Next
         p_modelState.HashTable("DataSet") = ds
     End Sub

@@ -22,15 +22,22 @@ Partial Public Class SetManagement
 
     Private Function BuildEmptySetDataSet(ByVal p_modelState As ModelState, ByVal setMainDisplay As String) As DataSet
         Dim ds As New DataSet
-        For Each displayKey As String In {setMainDisplay, "SetButton.InsertUpdate", "DirectoryLineProperties.InsertUpdate", "DirectoryLine.InsertUpdate"}
-            Dim helper As New DisplayBuilderHelper(p_modelState, Nothing, Nothing, Nothing)
-            Dim part As DataSet = helper.BuildDisplaySchemaByUserPrivileges(p_modelState, displayKey, m_UserPrivs, Nothing)
-            For Each dt As DataTable In part.Tables
-                If Not ds.Tables.Contains(dt.TableName) Then ds.Tables.Add(dt.Copy)
-            Next
+        AddDisplayTables(ds, p_modelState, setMainDisplay)
+        For Each displayKey As String In {"SetButton.InsertUpdate", "DirectoryLineProperties.InsertUpdate", "DirectoryLine.InsertUpdate"}
+            ' The caller's state keeps what the SetMain display left in it (the display a save uses).
+            AddDisplayTables(ds, New ModelState(p_modelState.ActionKey), displayKey)
         Next
         Return ds
     End Function
+
+    ''' <summary>Adds the tables of a display, as this user sees it, that ds has not yet (drop-downs shared by several displays come once).</summary>
+    Private Sub AddDisplayTables(ByVal ds As DataSet, ByVal p_modelState As ModelState, ByVal displayKey As String)
+        Dim helper As New DisplayBuilderHelper(p_modelState, Nothing, Nothing, Nothing)
+        Dim part As DataSet = helper.BuildDisplaySchemaByUserPrivileges(p_modelState, displayKey, m_UserPrivs, Nothing)
+        For Each dt As DataTable In part.Tables
+            If Not ds.Tables.Contains(dt.TableName) Then ds.Tables.Add(dt.Copy)
+        Next
+    End Sub
 
     ''' <summary>
     ''' INSERT: saves a new set from "DataSet": its SetMain row through SetMain (with its assignment,
