@@ -75,6 +75,8 @@ Public Class ConfiguredSetImport
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.Name.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.Extension.ToString Then
             ElseIf Column.ColumnName = Schema.DirectoryLineProperties.Fields.ClassOfRestrictionGUID.ToString Then
+            ElseIf Column.ColumnName = Schema.SetMain.Fields.SwitchGUID.ToString OrElse Column.ColumnName = Schema.SetMain.Fields.PortGUID.ToString Then
+                ' The set's switch and port, already taken from SetMain.
             Else
                 NewColumn = New DataColumn(Column.ColumnName, Column.DataType)
                 TransferPropertiesToColumn("DirectoryLineProperties", Column.ColumnName, NewColumn, False, True)
@@ -92,6 +94,8 @@ Public Class ConfiguredSetImport
                                             , Schema.View.SwitchSyncSetDeviceList.Fields.SYSVER.ToString
                                         }
         For Each fld As String In importFields
+            ' Fields SetMain carries itself come from there.
+            If Table.Columns.Contains(fld) Then Continue For
             Table.Columns.Add(fld, GetType(System.String))
             With Table.Columns(fld)
                 .ExtendedProperties.Add("ImportSourceTable", "SwitchSyncSetDeviceList")
@@ -135,8 +139,6 @@ Public Class ConfiguredSetImport
     ''' </summary>
     Private Sub CopyAllowDBNull(ByVal setRecord As DataSet)
         setRecord.Tables("ImportTable").Columns(Schema.SetMain.Fields.SiteGUID.ToString).AllowDBNull = False
-        'a BUILDING Configured Set can NOT be 'unassigned'. therefore import cannot unassign either
-        setRecord.Tables("ImportTable").Columns(Schema.SetMain.Fields.BuildingGUID.ToString).AllowDBNull = False
 
 
         ' Every imported button needs a port and a feature key map.

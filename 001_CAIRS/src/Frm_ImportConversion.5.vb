@@ -258,15 +258,15 @@ Partial Public Class Frm_ImportConversion
 
         ' Foreign keys are linked after the GUIDs are regenerated and the mapped values are
         ' copied, so they point at this record's rows.
-        beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_SetMain_GUID.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.GUID.ToString)
-        beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.SetButtonGUID.ToString) = beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetButton_GUID.ToString)
+        beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.SetGUID.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.GUID.ToString)
+        beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.SetButtonGUID.ToString) = beginModelStateDS.Tables("SetButton").Rows(0).Item(Unique.CAIRS.Common.Schema.SetButton.Fields.GUID.ToString)
         beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.DirLinePropsGUID.ToString) = beginModelStateDS.Tables("DirectoryLineProperties").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLineProperties.Fields.GUID.ToString)
 
         'Was getting exception for HuntGroup so placed a check to eliminate any such exception.
         If beginModelStateDS.Tables("SwitchHuntGroupMember") IsNot Nothing AndAlso Not beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Type.ToString) Is DBNull.Value Then
             Dim HuntType As Integer = CInt(beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Hunt_Group_Type.ToString))
             If HuntType = 1 Then    'In case of HuntGroup
-                beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString) = beginModelStateDS.Tables("SetMain").Rows(0).Item(Unique.CAIRS.Common.Schema.SetMain.Fields.SetMain_USOC.ToString)
+                beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString) = beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID.ToString)
                 beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.DirectoryLineGUID.ToString) = beginModelStateDS.Tables("DirectoryLine").Rows(0).Item(Unique.CAIRS.Common.Schema.DirectoryLine.Fields.GUID.ToString)
                 beginModelStateDS.Tables("SwitchHuntGroupMember").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID.ToString) = beginModelStateDS.Tables("SwitchHuntGroup").Rows(0).Item(Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.GUID.ToString)
             End If

@@ -13,6 +13,14 @@ Partial Public Class SetManagement
         For Each displayKey As String In {"HuntGroup.InsertUpdate", "HuntGroupMember.InsertUpdate"}
             AddDisplayTables(ds, New ModelState(p_modelState.ActionKey), displayKey)
         Next
+        ' A template that the import screen fills a column at a time: ConfiguredSetImport adds its
+        ' first SetMain row with the key alone, copies the tables, and marks the columns an imported
+        ' set requires itself.
+        For Each dt As DataTable In ds.Tables
+            For Each dc As DataColumn In dt.Columns
+                dc.AllowDBNull = True
+            Next
+        Next
         p_modelState.HashTable("DataSet") = ds
     End Sub
 
