@@ -88,6 +88,35 @@ Public Class SetManagementKeysTests
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM SpeedDialGroup WHERE GUID = '" & groupId.ToString & "'")))
     End Sub
 
+    <Fact>
+    Public Sub AnImportedSetOnAPortInUseIsRefusedExceptThroughTheSharedPortStep()
+        Dim port As Guid = Guid.NewGuid
+        Sql("INSERT INTO SetMain (GUID, SiteGUID, SwitchGUID, Set_Device_Identifier, PortGUID) VALUES (NEWID(), '" & SiteId.ToString & "', '" & SwitchId.ToString & "', 'on-port', '" & port.ToString & "')")
+
+        Dim refused As Exception = ImportOnPort("SetManagement.INSERT.Import", "second-on-port", port)
+        Dim taken As Exception = ImportOnPort("SetManagement.INSERT.Import.SharedPort", "shared-on-port", port)
+
+        Assert.Contains("Shared Port", refused.Message)
+        Assert.Null(taken)
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SetMain WHERE PortGUID = '" & port.ToString & "'")))
+    End Sub
+
+    ''' <summary>One imported record (a set on the port) sent as the import screen sends it; the exception it ends with, if any.</summary>
+    Private Function ImportOnPort(actionKey As String, identifier As String, port As Guid) As Exception
+        Dim ds As DataSet = SetManagement.GetEmptyDataSet()
+        Dim setId As Guid = Guid.NewGuid
+        ds.Tables("SetMain").Rows.Add(NewRow(ds.Tables("SetMain"), "GUID", setId, "SiteGUID", SiteId, "SwitchGUID", SwitchId, "Set_Device_Identifier", identifier, "PortGUID", port))
+        ds.Tables("SetButton").Rows.Add(NewRow(ds.Tables("SetButton"), "GUID", Guid.NewGuid, "SetGUID", setId, "Button_Number", 1, "Button_Type", 0, "Button_Channel", 0))
+        Dim ms As New ModelState(actionKey)
+        ms.HashTable("DataSet") = ds
+        Try
+            WinServiceController.TransferControl(ms, True, False)
+        Catch ex As Exception
+            Return ex
+        End Try
+        Return ms.Exception
+    End Function
+
     ''' <summary>IsHuntGroupScript and IsHuntGroupMemberScript as SetManagement.SELECT.GetConfigurationType gives them (ConfiguredSet.GetConfigurationType's request).</summary>
     Private Function Flags(setId As Guid) As Boolean()
         Dim ms As New ModelState("SetManagement.SELECT.GetConfigurationType")
