@@ -40,14 +40,14 @@ Public Class FrmBuildingConnectivityReport
   End Sub
   ''' <summary>
   ''' Both LoadData and LoadListAsync use this filter, so synchronous and asynchronous loads return
-  ''' the same rows, limited to the chosen inventory record.
+  ''' the same rows, limited to the chosen building.
   ''' </summary>
   Private Function GetSearchGroup(ByVal searchGuid As Guid) As Group
     Dim searchGroup As New Group(SearchOperator.And)
     Dim herrenSchema As New View.ConnectivityReportView
 
     With searchGroup
-      .AddItemToSearch(New Item(herrenSchema.[Fn](View.ConnectivityReportView.Fields.InventoryModuleGuid, False), "=", searchGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
+      .AddItemToSearch(New Item(herrenSchema.[Fn](View.ConnectivityReportView.Fields.BuildingGUID, False), "=", searchGuid, DbType.Guid, "", SimpleSqlFunctionType.None))
     End With
     Return searchGroup
   End Function

@@ -45,14 +45,14 @@ Public Class FrmConnectionConnectivityReport
 
 	''' <summary>
 	''' Builds the one filter shared by LoadData and LoadListAsync: only rows whose
-	''' Dedicated_Plant_ID equals searchGuid, so both load paths return the same rows.
+	''' ConnectionGUID (the connection group) equals searchGuid, so both load paths return the same rows.
 	''' </summary>
 	Private Function GetSearchGroup(ByVal searchGuid As System.Guid) As Unique.Utilities.Search.Group
 		Dim result As New Unique.Utilities.Search.Group
 		Dim schema As New Unique.CAIRS.Common.Schema.View.ConnectivityReportView
 
 		With result
-			.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.Dedicated_Plant_ID), "=", searchGuid, DbType.Guid))
+			.AddItemToSearch(New Unique.Utilities.Search.Item(schema.Fn(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.ConnectionGUID), "=", searchGuid, DbType.Guid))
 		End With
 
 		Return result

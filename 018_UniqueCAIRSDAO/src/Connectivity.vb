@@ -648,8 +648,8 @@ Friend Class Connectivity
     ''' changes remain in place for later calls on the same object.
     ''' </summary>
     Private Sub DoListByPath(ByVal p_modelState As Utilities.ModelState)
-        m_settings.ParentGuidFieldName = View.ConnectionPathAssignmentList.Fields.AssignmentGUID.ToString
-        m_settings.PrimarySortField = View.ConnectionPathAssignmentList.Fields.PathTerminalFrame.ToString
+        m_settings.ParentGuidFieldName = View.ConnectionPathAssignmentList.Fields.ConnectionGUID.ToString
+        m_settings.PrimarySortField = View.ConnectionPathAssignmentList.Fields.Path_Number.ToString
         m_settings.Displays.List = "Connectivity.List.PathsByAssignment"
         m_settings.Displays.ListClass = Nothing
         MyBase.DoList(p_modelState)

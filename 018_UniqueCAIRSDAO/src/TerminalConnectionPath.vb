@@ -454,7 +454,7 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
 #Region " //// ALLOWED ////"
 
     ''' <summary>
-    ''' Adds the GUID and BindingPostNumber of every path in the connection as a table named
+    ''' Adds the GUID and Path_Number of every path in the connection as a table named
     ''' after ConnectionPath.
     ''' </summary>
     Private Sub LoadAllowedPaths(connectionGuid As Guid, dsDisplay As DataSet)
@@ -470,11 +470,11 @@ schTermApp.Fn(Schema.View.TerminalAppearanceList.Fields.Path_Number), "<=", MyEn
         dbCommand.AddRawSQLText("SELECT ")
         dbCommand.AddRawSQLText(schPath.Fn(Schema.ConnectionPath.Fields.GUID, False))
         dbCommand.AddRawSQLText(",")
-        dbCommand.AddRawSQLText(schPath.Fn(Schema.ConnectionPath.Fields.BindingPostNumber, False))
+        dbCommand.AddRawSQLText(schPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False))
         dbCommand.AddRawSQLText(" FROM " & schPath.TableName)
 
         dbCommand.AddRawSQLText(" WHERE ")
-        dbCommand.AddSQLExpression(schPath.Fn(Schema.ConnectionPath.Fields.ConnectionGUID, False), "=", connectionGuid, DbType.Guid)
+        dbCommand.AddSQLExpression(schPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False), "=", connectionGuid, DbType.Guid)
 
         adapter.SelectCommand = dbCommand.BuildDbCommand
         adapter.SelectCommand.Connection = dbConn

@@ -180,12 +180,13 @@ namespace Infragistics.Win.UltraWinDataSource
 
         internal UltraDataRow(UltraDataRowsCollection parentCollection) { ParentCollection = parentCollection; }
 
+        /// <summary>The collection the row is (or was) in: a row removed from it (SetCount, Remove) keeps it, Disposed and at index -1.</summary>
         public UltraDataRowsCollection ParentCollection { get; private set; }
         public UltraDataBand Band { get { return ParentCollection.Band; } }
         public UltraDataRow ParentRow { get { return ParentCollection.ParentRow; } }
-        public int Index { get { return ParentCollection == null ? -1 : ParentCollection.IndexOf(this); } }
+        public int Index { get { return Disposed ? -1 : ParentCollection.IndexOf(this); } }
         public object Tag { get; set; }
-        public bool Disposed { get { return ParentCollection == null; } }
+        public bool Disposed { get; private set; }
 
         public object this[UltraDataColumn column] { get { return GetCellValue(column); } set { SetCellValue(column, value); } }
         public object this[string key] { get { return GetCellValue(Band.Columns[key]); } set { SetCellValue(Band.Columns[key], value); } }
@@ -212,7 +213,7 @@ namespace Infragistics.Win.UltraWinDataSource
             if (e.Cancel) return;
             if (e.CacheData) values[column] = e.NewValue; else values.Remove(column);
             source.OnCellDataUpdated(this, column);
-            ParentCollection?.OnItemChanged(this);
+            if (!Disposed) ParentCollection.OnItemChanged(this);
         }
 
         /// <summary>Drops the kept values, so the next read asks CellDataRequested again.</summary>
@@ -232,7 +233,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public UltraDataRowsCollection GetChildRows(string childBandKey) { return GetChildRows(Band.ChildBands[childBandKey]); }
         public UltraDataRowsCollection GetChildRows(int childBandIndex) { return GetChildRows(Band.ChildBands[childBandIndex]); }
 
-        internal void Detach() { ParentCollection = null; }
+        internal void Detach() { Disposed = true; }
     }
 
     /// <summary>The rows of a band under one parent row (or the root rows).</summary>

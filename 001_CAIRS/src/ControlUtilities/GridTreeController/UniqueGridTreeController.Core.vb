@@ -90,21 +90,18 @@ Namespace ControlUtilities.GridTreeController
         ''' Loads every row of a collection that has not been loaded yet (rather than block by block
         ''' as the grid shows them), e.g. before rows are dropped among them. Returns False when a
         ''' load failed; showErrors tells the user why. A progress manager, when given, counts the rows as they load.
+        ''' Rows Nothing loads the whole tree: the top rows and, under each row, the rows of every child band.
         ''' </summary>
         Public Function FetchAllDataFromServer(ByVal rows As UltraDataRowsCollection, ByVal showErrors As Boolean, Optional ByVal progress As CAIRS.ControlUtilities.ProgressManager.ProgressBase = Nothing) As Boolean
+            Dim wholeTree As Boolean = rows Is Nothing
+            If wholeTree Then rows = m_UltraData.Rows
             Dim bandProgress As CAIRS.ControlUtilities.ProgressManager.BandProgressItem = Nothing
             If progress IsNot Nothing Then
                 bandProgress = progress.BeginProgressForBand(rows.Count)
                 progress.UpdateProgressText()
             End If
             Try
-                For Each row As UltraDataRow In rows
-                    If Not IsRowInitialized(row) Then ManageCellDataRequested_LoadData(row, True)
-                    If bandProgress IsNot Nothing Then
-                        bandProgress.CurrentRecord += 1
-                        progress.UpdateProgressText()
-                    End If
-                Next
+                FetchAllDataFromServer_Rows(rows, wholeTree, bandProgress, progress)
                 Return True
             Catch ex As Exception
                 If showErrors Then DisplayMessage.ShowErrorForm(Me.ParentForm, ex)
@@ -113,6 +110,28 @@ Namespace ControlUtilities.GridTreeController
                 If progress IsNot Nothing Then progress.FinishProgressForBand(bandProgress)
             End Try
         End Function
+
+        ''' <summary>
+        ''' Loads the rows not loaded yet (by index: a child collection's first row, once loaded, sets
+        ''' the collection's real count) and, with childRowsToo, each loaded row's child rows beneath it.
+        ''' </summary>
+        Private Sub FetchAllDataFromServer_Rows(ByVal rows As UltraDataRowsCollection, ByVal childRowsToo As Boolean, ByVal bandProgress As CAIRS.ControlUtilities.ProgressManager.BandProgressItem, ByVal progress As CAIRS.ControlUtilities.ProgressManager.ProgressBase)
+            Dim index As Integer = 0
+            While index < rows.Count
+                Dim row As UltraDataRow = rows(index)
+                If Not IsRowInitialized(row) Then ManageCellDataRequested_LoadData(row, True)
+                If bandProgress IsNot Nothing Then
+                    bandProgress.CurrentRecord += 1
+                    progress.UpdateProgressText()
+                End If
+                If childRowsToo AndAlso IsRowInitialized(row) AndAlso GetRowManager(row).RelatedBand.HasChildBand Then
+                    For Each childBand As ZenleMexBand In GetRowManager(row).RelatedBand.ChildBandList
+                        FetchAllDataFromServer_Rows(row.GetChildRows(childBand.RelatedUltraDataBand), True, Nothing, Nothing)
+                    Next
+                End If
+                index += 1
+            End While
+        End Sub
 
         ''' <summary>Tells the forms a save ran (whether it succeeded).</summary>
         Private Sub OnAfterSaveData(ByVal modelSave As Unique.Utilities.ModelState, ByVal isSuccessful As Boolean)
@@ -144,7 +163,9 @@ Namespace ControlUtilities.GridTreeController
         ''' <summary>Loads the records the criteria select (and, when given, of a parent record).</summary>
         Public Function LoadData(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), Optional ByVal searchGuid As Guid = Nothing) As Boolean
             Try
+                Dim loadedBefore As Boolean = m_dataInitialized
                 LoadData_Begin(customParameters, searchGuid)
+                If loadedBefore Then LoadData_RemakeTopRows()
                 LoadData_Complete(False)
                 Return True
             Catch ex As Exception
@@ -165,7 +186,9 @@ Namespace ControlUtilities.GridTreeController
         ''' <summary>Loads the records in the background; DataLoaded and AfterDataLoaded tell when they came.</summary>
         Public Sub LoadDataAsync(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), Optional ByVal searchGuid As Guid = Nothing)
             Try
+                Dim loadedBefore As Boolean = m_dataInitialized
                 LoadData_Begin(customParameters, searchGuid)
+                If loadedBefore Then LoadData_RemakeTopRows()
             Catch ex As Exception
                 LoadData_Failed(ex)
                 Exit Sub
@@ -188,6 +211,8 @@ Namespace ControlUtilities.GridTreeController
         ''' band's list with its fixed keys), through the client facade or the custom load, and sets
         ''' each band up on the data source with its list's ModelState (which then holds its DataSet).
         ''' A custom load may replace the top band's model and add child bands with their models.
+        ''' A child band whose keys come from its parent row is asked after its parent band, with the
+        ''' keys of that band's first row, as a parent row asks for its child rows (LoadData_BeginChildBand).
         ''' </summary>
         Private Sub LoadData_Begin(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), ByVal searchGuid As Guid)
             If customParameters Is Nothing Then customParameters = New List(Of Unique.Utilities.UniqueModelStateItem)
@@ -197,7 +222,12 @@ Namespace ControlUtilities.GridTreeController
             m_primaryRecordSearchGuid = searchGuid
             PrimaryBand.ParentRowSearchColumns = customParameters
             Dim modelMain As New Unique.Utilities.ModelState("Maintenance.PerformMultipleActions")
+            Dim fromParentRow As New List(Of ZenleMexBand)
             For Each band As ZenleMexBand In PrimaryBand.GetAllChildBands()
+                If band IsNot PrimaryBand AndAlso band.ParentRowSearchColumns.Exists(Function(col) col.ColumnName <> String.Empty) Then
+                    fromParentRow.Add(band)
+                    Continue For
+                End If
                 Dim model As New Unique.Utilities.ModelState(band.Actions.ListActionKey)
                 band.TransferChildSearchKeysToModel(model, Nothing)
                 If band Is PrimaryBand AndAlso searchGuid <> Guid.Empty Then model.HashTable("GUID") = searchGuid
@@ -214,9 +244,16 @@ Namespace ControlUtilities.GridTreeController
             End If
 
             m_myAsyncLoad.LstBands = PrimaryBand.GetAllChildBands()
+            Dim batchIndex As Integer = 0
             For i As Integer = 0 To m_myAsyncLoad.LstBands.Count - 1
                 Dim band As ZenleMexBand = m_myAsyncLoad.LstBands(i)
-                Dim model As Unique.Utilities.ModelState = DirectCast(modelMain.ModelList(i), Unique.Utilities.ModelState)
+                Dim model As Unique.Utilities.ModelState
+                If fromParentRow.Contains(band) Then
+                    model = LoadData_BeginChildBand(band)
+                Else
+                    model = DirectCast(modelMain.ModelList(batchIndex), Unique.Utilities.ModelState)
+                    batchIndex += 1
+                End If
                 If model.Exception IsNot Nothing Then Throw model.Exception
                 If band Is PrimaryBand Then
                     band.Initialize(m_UltraData.Band, model, True)
@@ -225,7 +262,45 @@ Namespace ControlUtilities.GridTreeController
                     band.Initialize(If(parentData.ChildBands.Exists(band.Key), parentData.ChildBands(band.Key), parentData.ChildBands.Add(band.Key)), model, True)
                 End If
             Next
+            ' Those bands' rows come again, and only under their parent row, when that row asks for its children.
+            For Each band As ZenleMexBand In fromParentRow
+                band.PrimaryDataTable.Rows.Clear()
+            Next
         End Sub
+
+        ''' <summary>
+        ''' Asks for the list of a child band whose keys come from a parent row, with the keys of the
+        ''' first row its parent band loaded (its parent band is set up before it), so that the band
+        ''' gets its columns. With no parent row it is asked with its fixed keys alone; when its list
+        ''' cannot answer without a parent row, the band starts with an empty table.
+        ''' </summary>
+        Private Function LoadData_BeginChildBand(ByVal band As ZenleMexBand) As Unique.Utilities.ModelState
+            Dim model As New Unique.Utilities.ModelState(band.Actions.ListActionKey)
+            Dim parentTable As DataTable = band.ParentBand.PrimaryDataTable
+            Dim parentRow As UniqueRowManager = Nothing
+            If parentTable IsNot Nothing AndAlso parentTable.Rows.Count > 0 Then
+                parentRow = New UniqueRowManager(band.ParentBand, Nothing)
+                parentRow.RelatedDataRow = parentTable.Rows(0)
+            End If
+            band.TransferChildSearchKeysToModel(model, parentRow)
+            If UseLoadOnDemand Then model.HashTable("LoadOnDemand_Request") = String.Empty
+            Try
+                If m_customLoadDelegate Is Nothing Then
+                    WinController.TransferControlNoUI(model)
+                Else
+                    m_customLoadDelegate.Invoke(model)
+                End If
+            Catch ex As Exception
+                model.Exception = ex
+            End Try
+            If model.Exception IsNot Nothing AndAlso parentRow Is Nothing Then
+                model.Exception = Nothing
+                Dim emptyData As New DataSet
+                emptyData.Tables.Add(New DataTable)
+                model.HashTable("DataSet") = emptyData
+            End If
+            Return model
+        End Function
 
         ''' <summary>
         ''' Binds the data source (the top band's rows are made from its loaded DataSet as the grid
@@ -266,20 +341,28 @@ Namespace ControlUtilities.GridTreeController
             If e.Handled Then Return Not e.Failed
             Try
                 LoadData_Begin(PrimaryBand.ParentRowSearchColumns, m_primaryRecordSearchGuid)
-                m_ultraGridControl.DataSource = Nothing
-                m_UltraData.Rows.SetCount(0, True)
-                m_inInitialLoad = True
-                Try
-                    m_UltraData.Rows.SetCount(PrimaryBand.RowCount, True)
-                Finally
-                    m_inInitialLoad = False
-                End Try
+                LoadData_RemakeTopRows()
                 LoadData_Complete(False)
                 Return True
             Catch ex As Exception
                 Return LoadData_Failed(ex)
             End Try
         End Function
+
+        ''' <summary>
+        ''' Makes the top rows anew from the loaded DataSet, for a tree whose grid showed rows before:
+        ''' the data source made its top rows collection once, when the grid first asked for it.
+        ''' </summary>
+        Private Sub LoadData_RemakeTopRows()
+            m_ultraGridControl.DataSource = Nothing
+            m_UltraData.Rows.SetCount(0, True)
+            m_inInitialLoad = True
+            Try
+                m_UltraData.Rows.SetCount(PrimaryBand.RowCount, True)
+            Finally
+                m_inInitialLoad = False
+            End Try
+        End Sub
 
 #End Region
 
