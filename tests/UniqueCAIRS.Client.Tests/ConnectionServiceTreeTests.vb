@@ -13,14 +13,18 @@ Public Class ConnectionServiceTreeTests
     Friend Shared ReadOnly T1 As New Guid("5eed0000-0000-4000-8000-0000000000a1")
     Friend Shared ReadOnly T2 As New Guid("5eed0000-0000-4000-8000-0000000000a2")
 
-    ''' <summary>Answers the lists as the server does: the child list casts its "GUID" key, as the range list does.</summary>
+    ''' <summary>Answers the lists as the server does (a failed list of a batch keeps its exception): the child list casts its "GUID" key, as the range list does.</summary>
     Friend Class TerminalLoad
         Public Terminals As New List(Of Guid) From {T1, T2}
         Public Asked As New List(Of Guid)
         Public Sub Load(ByVal model As Unique.Utilities.ModelState)
             If model.ActionKey = "Maintenance.PerformMultipleActions" Then
                 For Each m As Unique.Utilities.ModelState In model.ModelList
-                    Answer(m)
+                    Try
+                        Answer(m)
+                    Catch ex As Exception
+                        m.Exception = ex
+                    End Try
                 Next
             Else
                 Answer(model)

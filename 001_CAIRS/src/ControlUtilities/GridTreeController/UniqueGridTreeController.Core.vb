@@ -211,8 +211,9 @@ Namespace ControlUtilities.GridTreeController
         ''' band's list with its fixed keys), through the client facade or the custom load, and sets
         ''' each band up on the data source with its list's ModelState (which then holds its DataSet).
         ''' A custom load may replace the top band's model and add child bands with their models.
-        ''' A child band whose keys come from its parent row is asked after its parent band, with the
-        ''' keys of that band's first row, as a parent row asks for its child rows (LoadData_BeginChildBand).
+        ''' A child band whose list cannot answer without its parent row (its model came back with an
+        ''' exception or, after one, unanswered) is asked again after its parent band, with the keys of
+        ''' that band's first row, as a parent row asks for its child rows (LoadData_BeginChildBand).
         ''' </summary>
         Private Sub LoadData_Begin(ByVal customParameters As List(Of Unique.Utilities.UniqueModelStateItem), ByVal searchGuid As Guid)
             If customParameters Is Nothing Then customParameters = New List(Of Unique.Utilities.UniqueModelStateItem)
@@ -222,12 +223,7 @@ Namespace ControlUtilities.GridTreeController
             m_primaryRecordSearchGuid = searchGuid
             PrimaryBand.ParentRowSearchColumns = customParameters
             Dim modelMain As New Unique.Utilities.ModelState("Maintenance.PerformMultipleActions")
-            Dim fromParentRow As New List(Of ZenleMexBand)
             For Each band As ZenleMexBand In PrimaryBand.GetAllChildBands()
-                If band IsNot PrimaryBand AndAlso band.ParentRowSearchColumns.Exists(Function(col) col.ColumnName <> String.Empty) Then
-                    fromParentRow.Add(band)
-                    Continue For
-                End If
                 Dim model As New Unique.Utilities.ModelState(band.Actions.ListActionKey)
                 band.TransferChildSearchKeysToModel(model, Nothing)
                 If band Is PrimaryBand AndAlso searchGuid <> Guid.Empty Then model.HashTable("GUID") = searchGuid
@@ -244,15 +240,13 @@ Namespace ControlUtilities.GridTreeController
             End If
 
             m_myAsyncLoad.LstBands = PrimaryBand.GetAllChildBands()
-            Dim batchIndex As Integer = 0
+            Dim fromParentRow As New List(Of ZenleMexBand)
             For i As Integer = 0 To m_myAsyncLoad.LstBands.Count - 1
                 Dim band As ZenleMexBand = m_myAsyncLoad.LstBands(i)
-                Dim model As Unique.Utilities.ModelState
-                If fromParentRow.Contains(band) Then
+                Dim model As Unique.Utilities.ModelState = DirectCast(modelMain.ModelList(i), Unique.Utilities.ModelState)
+                If band IsNot PrimaryBand AndAlso (model.Exception IsNot Nothing OrElse Not model.HashTable.Contains("DataSet")) Then
                     model = LoadData_BeginChildBand(band)
-                Else
-                    model = DirectCast(modelMain.ModelList(batchIndex), Unique.Utilities.ModelState)
-                    batchIndex += 1
+                    fromParentRow.Add(band)
                 End If
                 If model.Exception IsNot Nothing Then Throw model.Exception
                 If band Is PrimaryBand Then
@@ -269,19 +263,21 @@ Namespace ControlUtilities.GridTreeController
         End Sub
 
         ''' <summary>
-        ''' Asks for the list of a child band whose keys come from a parent row, with the keys of the
-        ''' first row its parent band loaded (its parent band is set up before it), so that the band
-        ''' gets its columns. With no parent row it is asked with its fixed keys alone; when its list
-        ''' cannot answer without a parent row, the band starts with an empty table.
+        ''' Asks for the list of a child band with the keys of the first row its parent band loaded (its
+        ''' parent band is set up before it), so that the band gets its columns. When its parent band has
+        ''' no row, the band starts with an empty table.
         ''' </summary>
         Private Function LoadData_BeginChildBand(ByVal band As ZenleMexBand) As Unique.Utilities.ModelState
             Dim model As New Unique.Utilities.ModelState(band.Actions.ListActionKey)
             Dim parentTable As DataTable = band.ParentBand.PrimaryDataTable
-            Dim parentRow As UniqueRowManager = Nothing
-            If parentTable IsNot Nothing AndAlso parentTable.Rows.Count > 0 Then
-                parentRow = New UniqueRowManager(band.ParentBand, Nothing)
-                parentRow.RelatedDataRow = parentTable.Rows(0)
+            If parentTable Is Nothing OrElse parentTable.Rows.Count = 0 Then
+                Dim emptyData As New DataSet
+                emptyData.Tables.Add(New DataTable)
+                model.HashTable("DataSet") = emptyData
+                Return model
             End If
+            Dim parentRow As New UniqueRowManager(band.ParentBand, Nothing)
+            parentRow.RelatedDataRow = parentTable.Rows(0)
             band.TransferChildSearchKeysToModel(model, parentRow)
             If UseLoadOnDemand Then model.HashTable("LoadOnDemand_Request") = String.Empty
             Try
@@ -293,12 +289,6 @@ Namespace ControlUtilities.GridTreeController
             Catch ex As Exception
                 model.Exception = ex
             End Try
-            If model.Exception IsNot Nothing AndAlso parentRow Is Nothing Then
-                model.Exception = Nothing
-                Dim emptyData As New DataSet
-                emptyData.Tables.Add(New DataTable)
-                model.HashTable("DataSet") = emptyData
-            End If
             Return model
         End Function
 
