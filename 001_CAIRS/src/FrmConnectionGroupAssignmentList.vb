@@ -29,6 +29,6 @@ Public Class FrmConnectionGroupAssignmentList
     Public Overrides Function GuidFieldNameInGrid() As String
         ' Casting to the Fields enum and calling ToString yields the member name, which is the
         ' grid column holding the path key used to pick the selected record.
-        Return CType(Schema.View.ConnectionPathAssignmentList.Fields._connection_path_guid, Schema.View.ConnectionPathAssignmentList.Fields).ToString
+        Return CType(Schema.View.ConnectionPathAssignmentList.Fields.PathGUID, Schema.View.ConnectionPathAssignmentList.Fields).ToString
     End Function
 End Class
