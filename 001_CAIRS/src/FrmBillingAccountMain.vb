@@ -768,6 +768,7 @@ Public Class FrmBillingAccountMain
             ' is not rebuilt when the number changes.
             m_frmPayment = New FrmFundingDeposit(FrmDetails.m_topPhoneNumber, m_accountType)
             m_frmPayment.MdiParent = Me
+            AddHandler m_frmPayment.FormDataUpdated, AddressOf FundingUpdated
 
             ' The account GUID is passed as both arguments, as it is for adjustments.
             If Not m_frmPayment.LoadDetails(GuidFieldValue, GuidFieldValue) Then
@@ -1092,6 +1093,7 @@ Public Class FrmBillingAccountMain
         If Not SaveStandardDataForm(m_frmOrganizationList) Then Return False
         If Not SaveStandardDataForm(m_frmSites) Then Return False
         If Not SaveStandardDataForm(m_frmAuthListDetails) Then Return False
+        If Not SaveStandardDataForm(m_frmPayment) Then Return False
 
         ' SaveAndAssign returns nothing, so address saves cannot stop the chain.
         If m_frmNewAddress IsNot Nothing Then m_frmNewAddress.SaveAndAssign()

@@ -3,7 +3,7 @@ Option Explicit On
 Imports Unique.CAIRS
 
 ''' <summary>
-''' Menu list of Billing Accounts: the records of Common.Actions.BillingAccount (its list, open, new, insert, update, delete actions), opened in the generic record window.
+''' Menu list of Billing Accounts: the records of Common.Actions.BillingAccount (its list, open, new, insert, update, delete actions), opened in the billing account window (FrmBillingAccountMain) with the menu entry's display option as the account type (1 official, 0 unofficial).
 ''' </summary>
 Public Class FrmBillingAccountSummaryMenu
     Inherits CAIRSMenuTreeForm
@@ -26,6 +26,10 @@ Public Class FrmBillingAccountSummaryMenu
             .Delete = New MenuListHelper.MenuActions.ActionItem(Common.Actions.BillingAccount.Delete, MenuListHelper.EnableForRecordState.SelectedRow)
         End With
         Return settings
+    End Function
+
+    Protected Overrides Function CreateNewEditForm() As FrmGenericEditMain
+        Return New FrmBillingAccountMain(AddressOf CallBack, DisplayOptionForForm, AddressOf ExecuteDeleteRecord)
     End Function
 
     ''' <summary>The actions the menu entry's privileges are checked against.</summary>

@@ -1,11 +1,14 @@
 Option Strict On
 Option Explicit On
 Imports CAIRS.ControlUtilities.Generic
+Imports CAIRS.ControlUtilities.GridTreeController
 
 ''' <summary>
 ''' The payments (funding deposits) of a billing account: BillingAccountFunding.LIST, whose parent
 ''' is the billing account GUID, with its insert, update and delete actions. Shown by the billing
-''' account window beside the adjustments (FrmAccountAdjustments).
+''' account window beside the adjustments (FrmAccountAdjustments); new rows are the account's, and
+''' the window saves them with the account and hears of each save (FormDataUpdated) to refresh the
+''' account's funding figures.
 ''' </summary>
 Public Class FrmFundingDeposit
     Inherits FrmGenericListDetails
@@ -39,6 +42,30 @@ Public Class FrmFundingDeposit
     ''' </summary>
     Public Function LoadDetails(ByVal detailRecordGuid As System.Guid, ByVal parentSearchGuid As System.Guid) As Boolean
         Return LoadData(parentSearchGuid)
+    End Function
+
+    Protected Overrides Sub CreateTreeController_AfterTreeControllerCreated(ByVal treeController As UniqueGridTreeController, ByVal p_actionSet As UniqueActionSet)
+        MyBase.CreateTreeController_AfterTreeControllerCreated(treeController, p_actionSet)
+        AddHandler treeController.AfterRowAdded, AddressOf TreeController_AfterRowAdded
+    End Sub
+
+    Protected Overrides Sub BeforeDisposeTreeController()
+        MyBase.BeforeDisposeTreeController()
+        If TreeController Is Nothing Then Return
+        RemoveHandler TreeController.AfterRowAdded, AddressOf TreeController_AfterRowAdded
+    End Sub
+
+    ''' <summary>A new payment is the account's the list was loaded for.</summary>
+    Private Sub TreeController_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccountFunding.Fields.BillingAccountGUID.ToString(), SearchGuid)
+    End Sub
+
+    ''' <summary>Saves the payments; after a save of changes the forms listening (the account window) are told.</summary>
+    Protected Overrides Function DoSave() As Boolean
+        Dim hadChanges As Boolean = HasChanges
+        If Not MyBase.DoSave() Then Return False
+        If hadChanges Then RaiseFormDataUpdatedEvent(Me)
+        Return True
     End Function
 
 End Class

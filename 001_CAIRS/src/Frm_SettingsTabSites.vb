@@ -32,6 +32,26 @@ Public Class Frm_SettingsTabSites
         Return New FrmSiteMain(AddressOf CallBack, AddressOf ExecuteDeleteRecord)
     End Function
 
+    ''' <summary>
+    ''' A new site from the list has no parent site, so it takes the root level of the site levels
+    ''' (the site tree's level list, as SiteSelector reads it), set before the window loads it.
+    ''' </summary>
+    Protected Overrides Sub CreateNewRecord()
+        Dim frm As FrmSiteMain = DirectCast(CreateNewEditForm(), FrmSiteMain)
+        frm.LevelNumber = NewSiteLevelNumber()
+        frm.ShowForm(Guid.Empty)
+    End Sub
+
+    ''' <summary>The root level of the site levels (SiteSelector throws when none are defined).</summary>
+    Public Shared Function NewSiteLevelNumber() As Byte
+        Dim ms As New Unique.Utilities.ModelState(Common.Actions.Site.List)
+        WinController.TransferControl(ms)
+        Using levels As New SiteSelector
+            levels.Initialize(ms)
+            Return levels.RootSiteLevelNumber
+        End Using
+    End Function
+
     ''' <summary>The actions the menu entry's privileges are checked against.</summary>
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Return New Common.Actions.ActionSecurityGroup(New Common.Actions.Site)

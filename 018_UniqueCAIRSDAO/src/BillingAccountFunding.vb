@@ -99,7 +99,7 @@ Public Class BillingAccountFunding
     End If
 
     Dim dfSchema As New Schema.BillingAccountFunding
-    Dim dsFunding As DataSet = p_modelState.HashTable.Item("DataSet"), atPayOffs As DataTable = dsFunding.Tables.Item(dfSchema.TableName)
+    Dim dsFunding As DataSet = p_modelState.HashTable.Item("DataSet"), atPayOffs As DataTable = dsFunding.Tables(0)
 
     For Each dr As DataRow In atPayOffs.Rows
       If GuidHelper.IsGuidValueEmpty(dr.Item(dfSchema.Fn(Schema.BillingAccountFunding.Fields.UserGuid))) Then

@@ -151,7 +151,7 @@ Namespace Display
             ''' </summary>
             Public Function CheckForAndSetupSiteLimit() As Boolean
 
-                Dim SiteGUIDName = Schema.Site.Fields.GUID.ToString
+                Dim SiteGUIDName = SiteItemDefinitions.SiteGuidFieldName
 
                 If LimitBySite AndAlso SiteField IsNot Nothing Then
                     Return True

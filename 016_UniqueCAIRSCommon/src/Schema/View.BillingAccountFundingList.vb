@@ -167,10 +167,12 @@ Namespace Schema
 
                 ' Payment export columns: the receipt number, submitted amount, note, received date
                 ' and account number under the export's names; the rest has no source column (NULL).
-                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Receipt_Number), Fields.PaymentNumber.ToString, GetType(String)))
-                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Amount_Submitted), Fields.PaymentAmount.ToString, GetType(Decimal)))
-                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Note), Fields.PaymentText.ToString, GetType(String)))
-                m_DbFields.Add(New DBField(myFunding.TableName, myFunding.Fn(BillingAccountFunding.Fields.Received_Date), Fields.EffectiveDate.ToString, GetType(DateTime)))
+                ' The payment's own columns are read here as expressions (no table), so that a
+                ' payment saved from the list is written from its own columns alone.
+                m_DbFields.Add(New DBField(String.Empty, myFunding.Fn(BillingAccountFunding.Fields.Receipt_Number, True), Fields.PaymentNumber.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, myFunding.Fn(BillingAccountFunding.Fields.Amount_Submitted, True), Fields.PaymentAmount.ToString, GetType(Decimal)))
+                m_DbFields.Add(New DBField(String.Empty, myFunding.Fn(BillingAccountFunding.Fields.Note, True), Fields.PaymentText.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(String.Empty, myFunding.Fn(BillingAccountFunding.Fields.Received_Date, True), Fields.EffectiveDate.ToString, GetType(DateTime)))
                 m_DbFields.Add(New DBField(myBillingAccount.TableName, myBillingAccount.Fn(BillingAccount.Fields.Account_Number), Fields.FundingAccount.ToString, GetType(String)))
                 m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.AgencyName.ToString, GetType(String)))
                 m_DbFields.Add(New DBField(String.Empty, "NULL", Fields.CompetitionType.ToString, GetType(String)))
