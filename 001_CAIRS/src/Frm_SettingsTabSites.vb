@@ -34,20 +34,20 @@ Public Class Frm_SettingsTabSites
 
     ''' <summary>
     ''' A new site from the list has no parent site, so it takes the root level of the site levels
-    ''' (the site tree's level list, as SiteSelector reads it), set before the window loads it.
+    ''' (the site tree's level list, Site.LIST), set before the window loads it.
     ''' </summary>
     Protected Overrides Sub CreateNewRecord()
+        Dim siteTree As New Unique.Utilities.ModelState(Common.Actions.Site.List)
+        If Not WinController.TransferControl(siteTree, Me) Then Exit Sub
         Dim frm As FrmSiteMain = DirectCast(CreateNewEditForm(), FrmSiteMain)
-        frm.LevelNumber = NewSiteLevelNumber()
+        frm.LevelNumber = NewSiteLevelNumber(siteTree)
         frm.ShowForm(Guid.Empty)
     End Sub
 
-    ''' <summary>The root level of the site levels (SiteSelector throws when none are defined).</summary>
-    Public Shared Function NewSiteLevelNumber() As Byte
-        Dim ms As New Unique.Utilities.ModelState(Common.Actions.Site.List)
-        WinController.TransferControl(ms)
+    ''' <summary>The root level of the site levels in Site.LIST's site tree, as SiteSelector reads it (it throws when none are defined).</summary>
+    Public Shared Function NewSiteLevelNumber(ByVal siteTree As Unique.Utilities.ModelState) As Byte
         Using levels As New SiteSelector
-            levels.Initialize(ms)
+            levels.Initialize(siteTree)
             Return levels.RootSiteLevelNumber
         End Using
     End Function
