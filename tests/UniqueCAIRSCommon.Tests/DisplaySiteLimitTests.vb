@@ -17,6 +17,11 @@ Public Class DisplaySiteLimitTests
         Dim buildings As New Defaults.DisplaySchemaData With {.SourceSchema = New Building}
         Assert.True(buildings.CheckForAndSetupSiteLimit())
         Assert.Equal("SiteGUID", buildings.SiteField.NameInView)
+
+        ' A list of the sites themselves is limited by the site's own key.
+        Dim sites As New Defaults.DisplaySchemaData With {.SourceSchema = New View.SiteInfoWithPath}
+        Assert.True(sites.CheckForAndSetupSiteLimit())
+        Assert.Equal(Site.Fields.GUID.ToString, sites.SiteField.PermName)
     End Sub
 
 End Class

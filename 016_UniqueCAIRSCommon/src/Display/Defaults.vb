@@ -145,7 +145,8 @@ Namespace Display
             End Property
             ''' <summary>
             ''' This checks, in order: an explicitly set site limit, a Site GUID field on the
-            ''' source, then the first field whose relationship points at the Site table. Field
+            ''' source (SiteGUID), the site's own key on a source of sites (the Site table's GUID),
+            ''' then the first field whose relationship points at the Site table. Field
             ''' order decides which related field is chosen. A match overwrites SiteField and turns
             ''' on LimitBySite.
             ''' </summary>
@@ -157,6 +158,11 @@ Namespace Display
                     Return True
                 ElseIf SourceSchema.DataFields.Contains(SiteGUIDName) Then
                     SiteField = SourceSchema.DataFields(SiteGUIDName)
+                    LimitBySite = True
+
+                    Return True
+                ElseIf SourceSchema.DataFields.Contains(Schema.Site.Fields.GUID.ToString) AndAlso SourceSchema.DataFields(Schema.Site.Fields.GUID.ToString).TableName = Schema.Site.TblName Then
+                    SiteField = SourceSchema.DataFields(Schema.Site.Fields.GUID.ToString)
                     LimitBySite = True
 
                     Return True
