@@ -32,6 +32,26 @@ Public Class Frm_SettingsTabSites
         Return New FrmSiteMain(AddressOf CallBack, AddressOf ExecuteDeleteRecord)
     End Function
 
+    ''' <summary>
+    ''' A new site from the list has no parent site, so it takes the root level of the site levels
+    ''' (the site tree's level list, Site.LIST), set before the window loads it.
+    ''' </summary>
+    Protected Overrides Sub CreateNewRecord()
+        Dim siteTree As New Unique.Utilities.ModelState(Common.Actions.Site.List)
+        If Not WinController.TransferControl(siteTree, Me) Then Exit Sub
+        Dim frm As FrmSiteMain = DirectCast(CreateNewEditForm(), FrmSiteMain)
+        frm.LevelNumber = NewSiteLevelNumber(siteTree)
+        frm.ShowForm(Guid.Empty)
+    End Sub
+
+    ''' <summary>The root level of the site levels in Site.LIST's site tree, as SiteSelector reads it (it throws when none are defined).</summary>
+    Public Shared Function NewSiteLevelNumber(ByVal siteTree As Unique.Utilities.ModelState) As Byte
+        Using levels As New SiteSelector
+            levels.Initialize(siteTree)
+            Return levels.RootSiteLevelNumber
+        End Using
+    End Function
+
     ''' <summary>The actions the menu entry's privileges are checked against.</summary>
     Public Shared Function RelatedActions() As Unique.Utilities.Menu.IActionSecurityGroup
         Return New Common.Actions.ActionSecurityGroup(New Common.Actions.Site)
