@@ -286,11 +286,11 @@ Partial Public Class ConfiguredSetDevice
     Public Function GetButton(btnNumber As Integer, btnType As SetTypeButton.ButtonType, Optional btnChannel As Integer = 0) As DataRow
         If Not HasButtonsLoaded() Then Return Nothing
 
-        ' Stored fields are read as strings and compared with the numeric arguments.
+        ' Stored fields are read as numbers and compared with the numeric arguments.
         Dim savedRows = From btn In Buttons.Select()
-                        Where btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Number)) = btnNumber _
-                            AndAlso btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Type)) = btnType _
-                            AndAlso btn.Field(Of String)(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Channel)) = btnChannel
+                        Where CInt(btn(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Number))) = btnNumber _
+                            AndAlso CInt(btn(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Type))) = btnType _
+                            AndAlso CInt(btn(_confSetButton.Fn(View.ConfiguredSetButton.Fields.Button_Channel))) = btnChannel
                         Select btn
 
         ' When several rows match, the first one wins. No buttons or no match gives Nothing.
@@ -424,6 +424,10 @@ Partial Public Class ConfiguredSetDevice
             If _primaryKey = -1 Then
                 _primaryKey = GetLowestButtonNumber()
             End If
+
+            ' A new set starts with its primary number button, which the values below fill in (a set
+            ' type chosen later renumbers it to its lowest button).
+            If _isNew AndAlso GetButton(Me.PrimaryKey, SetTypeButton.ButtonType.Standard) Is Nothing Then AddNumberButton(Me.PrimaryKey, SetTypeButton.ButtonType.Standard)
 
             RaiseEvent ButtonsLoaded(Me, EventArgs.Empty)
             ' A base set's first row is renumbered to PrimaryKey, so the lookups by PrimaryKey

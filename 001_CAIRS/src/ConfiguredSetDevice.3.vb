@@ -190,6 +190,8 @@ Partial Public Class ConfiguredSetDevice
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Button_Type)) = btnType
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetGUID)) = SetGuid
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Appearance_Type)) = "Single"
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Appearance)) = 0
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Blank)) = False
     End Sub
 
     ''' <summary>

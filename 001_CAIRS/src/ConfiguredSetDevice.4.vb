@@ -31,15 +31,15 @@ Partial Public Class ConfiguredSetDevice
 
     Friend Sub CompareAssignedButtonsToVirtualButtons()
 
-        If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(SchemaView.ConfiguredSetDevice.Fields.SetTypeGuid, DataRowVersion.Current)) AndAlso SetType IsNot Nothing AndAlso Buttons IsNot Nothing Then
+        If Not GuidHelper.IsGuidValueEmpty(GetDeviceValue(SchemaView.ConfiguredSetDevice.Fields.SetTypeGuid, DataRowVersion.Current)) AndAlso SetType IsNot Nothing AndAlso Buttons IsNot Nothing AndAlso Buttons.Select().Length > 0 Then
 
             'Need to find the last button number of the existing Set 
-            Dim lastExistingButton As Integer = Buttons.Select().Where(Function(f) f.RowState <> DataRowState.Deleted).Select(Function(m) CInt(m("ButtonNumber"))).Min()
+            Dim lastExistingButton As Integer = Buttons.Select().Where(Function(f) f.RowState <> DataRowState.Deleted).Select(Function(m) CInt(m(ConfSetButtonSchema.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Number, False)))).Min()
 
             'Validate that there is not an existing button number on the set type 
             Dim vbParam As New ModelState("SetMain.LIST.CompareAssignedButtonsToVirtualButtons")
-            ' ButtonNumber receives the lowest number among the buttons not marked deleted. Min
-            ' throws if there are no such buttons.
+            ' ButtonNumber receives the lowest number among the buttons not marked deleted (a set
+            ' with no buttons yet has nothing to compare).
             vbParam.HashTable.Item("SetTypeGuid") = GetDeviceValue(SchemaView.ConfiguredSetDevice.Fields.SetTypeGuid, DataRowVersion.Current)
             vbParam.HashTable.Item("SwitchType") = Me.SwitchType
             vbParam.HashTable.Item("ButtonNumber") = lastExistingButton
@@ -53,7 +53,7 @@ Partial Public Class ConfiguredSetDevice
 
             ' Select() without arguments returns current rows only, so deleted buttons are left
             ' out here as well.
-            Dim existingButtons = From btn As DataRow In Buttons.Select() Select New With {.ButtonNumber = CInt(btn("ButtonNumber")), .ButtonChannel = CInt(btn("ButtonChannel"))}
+            Dim existingButtons = From btn As DataRow In Buttons.Select() Select New With {.ButtonNumber = CInt(btn(ConfSetButtonSchema.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Number, False))), .ButtonChannel = CInt(btn(ConfSetButtonSchema.Fn(SchemaView.ConfiguredSetButton.Fields.Button_Channel, False)))}
             Dim virtualButtonSchema As New SetTypeVirtualButton()
             Dim virtualButtons = From vBtn As DataRow In SetType.Tables(virtualButtonSchema.TableName).Select() Select New With {.ButtonNumber = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.Virtual_Button_Number))), .ButtonChannel = CInt(vBtn(virtualButtonSchema.Fn(SetTypeVirtualButton.Fields.Group_Number)))}
             ' Max throws when the set type has no virtual buttons.

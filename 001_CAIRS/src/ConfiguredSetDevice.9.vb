@@ -89,12 +89,12 @@ Partial Public Class ConfiguredSetDevice
         Return fields
     End Function
     ''' <summary>
-    ''' S20 and the sort key are the base set of required device fields. Overrides replace this
+    ''' The set device identifier and the sort key are the base set of required device fields. Overrides replace this
     ''' list.
     ''' </summary>
     Protected Overridable Function GetDevicePropertiesPaneRequiredFields() As List(Of String)
         Dim fields As New List(Of String)
-        fields.Add(SetMain.Fields.S20.ToString)
+        fields.Add(SetMain.Fields.Set_Device_Identifier.ToString)
         fields.Add(DirectoryLine.Fields.SortKey.ToString)
         Return fields
     End Function

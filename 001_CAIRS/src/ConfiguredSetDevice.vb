@@ -27,7 +27,7 @@ Partial Public Class ConfiguredSetDevice
 
 #Region "Events"
 
-    Private _buttonsLoadeds As List(Of EventHandler)
+    Private _buttonsLoadeds As New List(Of EventHandler)
     ''' <summary>
     ''' List-backed events keep every subscriber. A handler must not subscribe to or unsubscribe
     ''' from the same event while it is being raised, since the For Each would then throw.
@@ -67,7 +67,7 @@ Partial Public Class ConfiguredSetDevice
 
     Public Event DeviceLoadFailed As DeviceLoadFailedEventHandler
 
-    Private _setTypeLoadedHandlers As List(Of EventHandler)
+    Private _setTypeLoadedHandlers As New List(Of EventHandler)
     Public Custom Event SetTypeLoaded As EventHandler
         AddHandler(value As EventHandler)
             _setTypeLoadedHandlers.Add(value)
@@ -163,7 +163,7 @@ Partial Public Class ConfiguredSetDevice
         End Get
     End Property
 
-    Private ReadOnly _setRecordSyncObject As Object
+    Private ReadOnly _setRecordSyncObject As New Object
     Private _setRecord As DataSet
     Public Property SetRecord As DataSet
         Get
@@ -235,7 +235,7 @@ Partial Public Class ConfiguredSetDevice
     Public Property AssignmentGuid As Guid
 
     Public Const FEATURES As String = "Features"
-    Private ReadOnly _customScriptFields As String()
+    Private ReadOnly _customScriptFields As String() = {View.ConfiguredSetDevice.Fields.SetTypeGUID.ToString, View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID.ToString, View.ConfiguredSetDevice.Fields.SetTemplateGUID.ToString, View.ConfiguredSetDevice.Fields.PortGUID.ToString, View.ConfiguredSetButton.Fields.NumberPlanListingGUID.ToString, View.ConfiguredSetButton.Fields.CallPickUpGroupGUID.ToString, View.ConfiguredSetButton.Fields.IntercomGroupGUID.ToString, View.ConfiguredSetButton.Fields.AcdGroupGUID.ToString}
     Private _newMultilineHuntSet As Boolean
 #End Region
 
@@ -249,7 +249,7 @@ Partial Public Class ConfiguredSetDevice
         End Get
     End Property
 
-    Private _siteChangedEventHandlers As List(Of EventHandler)
+    Private _siteChangedEventHandlers As New List(Of EventHandler)
     Public Custom Event SiteChanged As EventHandler
         AddHandler(value As EventHandler)
             _siteChangedEventHandlers.Add(value)
@@ -464,7 +464,7 @@ Partial Public Class ConfiguredSetDevice
     Public Overridable Sub ConvertToISDN()
     End Sub
 
-    Private _confSetDevice As View.ConfiguredSetDevice
+    Private _confSetDevice As New View.ConfiguredSetDevice
 
     Public ReadOnly Property ConfSetDeviceSchema As View.ConfiguredSetDevice
         Get
@@ -479,7 +479,7 @@ Partial Public Class ConfiguredSetDevice
 
     Private _isNewSpeedDial As Boolean
 
-    Private _primaryKey As Integer
+    Private _primaryKey As Integer = -1
     Public ReadOnly Property PrimaryKey As Integer
         Get
             ' -1 marks the key as not yet computed. Once computed it is returned as is, and it
@@ -628,44 +628,44 @@ Partial Public Class ConfiguredSetDevice
         DeviceRow(fldName) = value
     End Sub
 
-    Private _buttonTextChangedHandles As List(Of EventHandler)
-    Private _buttonAddedHandles As List(Of ButtonChangedHandler)
-    Private _buttonDeletedHandles As List(Of ButtonChangedHandler)
-    Private _confSetButton As View.ConfiguredSetButton
+    Private _buttonTextChangedHandles As New List(Of EventHandler)
+    Private _buttonAddedHandles As New List(Of ButtonChangedHandler)
+    Private _buttonDeletedHandles As New List(Of ButtonChangedHandler)
+    Private _confSetButton As New View.ConfiguredSetButton
     Private _buttonDeletedInterally As ButtonChangedHandler
     Private _syncingDirLineProperties As Boolean
     Private _featuresLoaded As EventHandler
-    Private _switchFeatures As View.SetButtonFeaturesDetailed
+    Private _switchFeatures As New View.SetButtonFeaturesDetailed
     Private _tempSetFeaturesDict As Dictionary(Of Guid, List(Of Guid))
     Private _setImageLoadedHandler As EventHandler
     Private _changingSetTypeAsResultOfSetTemplateChange As Boolean
-    Private _setDevice As View.SetDevice
-    Private _selectedAppearanceChangedHandlers As List(Of EventHandler)
+    Private _setDevice As New View.SetDevice
+    Private _selectedAppearanceChangedHandlers As New List(Of EventHandler)
     Private _selectedAppearance As ButtonAppearance
     Private _lastSelectedAppearance As ButtonAppearance
-    Private _standardGrps As Dictionary(Of Guid, List(Of ButtonAppearance))
-    Private _softGrps As Dictionary(Of Guid, List(Of ButtonAppearance))
-    Private _featureGrps As Dictionary(Of Guid, List(Of ButtonAppearance))
-    Private _expansionGrps As Dictionary(Of Guid, List(Of ButtonAppearance))
+    Private _standardGrps As New Dictionary(Of Guid, List(Of ButtonAppearance))
+    Private _softGrps As New Dictionary(Of Guid, List(Of ButtonAppearance))
+    Private _featureGrps As New Dictionary(Of Guid, List(Of ButtonAppearance))
+    Private _expansionGrps As New Dictionary(Of Guid, List(Of ButtonAppearance))
     Private _setTypeImage As Image
-    Private _fkmFeats As View.FeatureKeyMapFeaturesDetailed
+    Private _fkmFeats As New View.FeatureKeyMapFeaturesDetailed
     Private _featureKeyMap As DataSet
-    Private _featureKeyMapChangedHandlers As List(Of EventHandler)
+    Private _featureKeyMapChangedHandlers As New List(Of EventHandler)
     Private _cancelFkmChange As Boolean
     Private _setTemplate As DataRow
-    Private _setTemplateChangedHandlers As List(Of EventHandler)
-    Public SetTemplateSchema As SetTemplate
+    Private _setTemplateChangedHandlers As New List(Of EventHandler)
+    Public SetTemplateSchema As New SetTemplate
     Private m_isLoadSetTemplatePending As Boolean
     Private m_modelPendingLoadSetTemplate As ModelState
-    Private _numberChangedHandlers As List(Of NumberChangedEventHandler)
+    Private _numberChangedHandlers As New List(Of NumberChangedEventHandler)
     Private _numberAppManager As NumberAppearanceManager
-    Private _portChangedHandlers As List(Of EventHandler)
+    Private _portChangedHandlers As New List(Of EventHandler)
     Protected _blockNewScriptsUntilInstallComplete As Boolean
-    Private _specSwitchFieldsSchema As SpecializedSwitchFields
+    Private _specSwitchFieldsSchema As New SpecializedSwitchFields
     Private _scriptParameters As ScriptParametersNew
     Private _scripts As DataSet
     Private _asyncProcessesRunning As Integer
-    Private ReadOnly _asyncProcessTracker As Object
+    Private ReadOnly _asyncProcessTracker As New Object
     Private _confType As ConfigurationType
     Private _columnsWithCustomErrorHandler As System.Collections.Specialized.StringCollection
     Private disposedValue As Boolean

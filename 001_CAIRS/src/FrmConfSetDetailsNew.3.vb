@@ -512,12 +512,12 @@ Partial Public Class FrmConfSetDetailsNew
         ' During initialization the stored identifier is left as loaded.
         If initialize Then Exit Sub
 
-        Dim currentValue As String = StringManip.ObjectToString(Me.amcDetails.CurrentCellValue(Unique.CAIRS.Common.Schema.SetMain.Fields.SetDeviceIdentifier.ToString))
+        Dim currentValue As String = StringManip.ObjectToString(Me.amcDetails.CurrentCellValue(Unique.CAIRS.Common.Schema.SetMain.Fields.Set_Device_Identifier.ToString))
         Dim setGuidString As String = GuidFieldValue.ToString
         Dim setGUIDLastSegement As String = setGuidString.Substring(setGuidString.LastIndexOf("-") + 1).ToUpper
 
-        Dim convertedDate As String = StringManip.ReplaceAll(Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.SetMain.Fields.CallNumberListingGUID.ToString).Text, String.Empty, " ", "-", ":") 'Get the directory number, remove spaces, dashes and colons
-        Dim buttonNumber As String = Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.NumberPlanListingGUID.ToString).Text
+        Dim convertedDate As String = StringManip.ReplaceAll(Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.NumberPlanListingGUID.ToString).Text, String.Empty, " ", "-", ":") 'Get the directory number, remove spaces, dashes and colons
+        Dim buttonNumber As String = Me.amcDetails.GridRow.Cells(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Primary_Number_Button.ToString).Text
         ' The identifier is the button cell text, the directory number with spaces, dashes and
         ' colons removed, and the upper-cased last segment of the set GUID. For example, "1", "555
         ' 123-4567" and a GUID ending "-00a1b2c3d4e5" give "1-5551234567-00A1B2C3D4E5".
@@ -526,7 +526,7 @@ Partial Public Class FrmConfSetDetailsNew
         ' A value that is already current is not written back.
         If currentValue = newValue Then Exit Sub
 
-        Me.amcDetails.CurrentCellValue(Unique.CAIRS.Common.Schema.SetMain.Fields.SetDeviceIdentifier.ToString) = newValue
+        Me.amcDetails.CurrentCellValue(Unique.CAIRS.Common.Schema.SetMain.Fields.Set_Device_Identifier.ToString) = newValue
 
     End Sub
 

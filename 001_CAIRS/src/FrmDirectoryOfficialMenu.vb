@@ -191,7 +191,7 @@ Public Class FrmDirectoryOfficialMenu
                 Case SetManagementDerived.ConfigurationType.SpeedDialGroup
                     frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Unique.CAIRS.Common.Actions.SpeedDialGroupManagement), SwitchGuid, switchType, setType, False)
                 Case Else
-                    frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), SwitchGuid, switchType, setType, False)
+                    frm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Actions.ConfiguredSetDevice), SwitchGuid, switchType, setType, False)
             End Select
 
             ' This means the set record was already created at some point. It was being added to a work order and then it was selected by use of the Add button.
@@ -207,7 +207,7 @@ Public Class FrmDirectoryOfficialMenu
         ''' </summary>
         Public Function ShowAddNewForm(ByVal p_CallBack As FrmGenericEditMain.Callback) As Boolean
 
-            Dim frm As New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), SetManagementDerived.ConfigurationType.ConfiguredSet)
+            Dim frm As New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Actions.ConfiguredSetDevice), SetManagementDerived.ConfigurationType.ConfiguredSet)
 
             ' this is coming from the work order layout for allocating a new set during work order execution
             frm.WorkOrderInfo = m_WorkOrderInfoObject

@@ -474,7 +474,7 @@ Public Class FrmSetManagementList
         result.AddActionItemKey(New PendingScriptsSets, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
         result.AddActionItemKey(New UserActivityLogDeletedSet, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
         'For CARS 4745
-        result.AddActionItemKey(New ConfiguredSetDevice, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
+        result.AddActionItemKey(New Actions.ConfiguredSetDevice, "Standard Actions", ActionTypes.Standard, ActionInterfaceTypes.Desktop)
 
         Return result
     End Function
@@ -633,7 +633,7 @@ Public Class FrmSetManagementList
                 Case Schema.SetManagementDerived.ConfigurationType.SpeedDialGroup
                     newForm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New SpeedDialGroupManagement), switchGuid, switchType, configType, False)
                 Case Else
-                    newForm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), switchGuid, switchType, configType, LoadedFromConfiguredBaseSetView)
+                    newForm = New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Actions.ConfiguredSetDevice), switchGuid, switchType, configType, LoadedFromConfiguredBaseSetView)
             End Select
             SetFrmMainMetaProperties(newForm)
             newForm.FillAccountingEntryInfo = FillAccountingEntryInfo
@@ -662,7 +662,7 @@ Public Class FrmSetManagementList
         ''' value, and the work order number and GUID are passed only on this path.
         ''' </summary>
         Public Function ShowAddNewForm(p_CallBack As FrmGenericEditMain.Callback) As Boolean
-            Dim newForm As New FrmSetManagementNew(p_CallBack, New ActionSetBase(New ConfiguredSetDevice), DirectCast(Nothing, Schema.SetManagementDerived.ConfigurationType))
+            Dim newForm As New FrmSetManagementNew(p_CallBack, New ActionSetBase(New Actions.ConfiguredSetDevice), DirectCast(Nothing, Schema.SetManagementDerived.ConfigurationType))
             SetFrmMainMetaProperties(newForm)
             newForm.WorkOrderInfo = m_WorkOrderInfoObject
             newForm.WorkOrderNumber = m_WorkOrderNumber

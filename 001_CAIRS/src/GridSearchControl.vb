@@ -72,7 +72,7 @@ Implements Unique.Utilities.BaseClass.IWaitConfigUI
     ''' These editor buttons, like the grid, search manager, menu form and advanced controls below,
     ''' are WithEvents as well, so replacing any of them rewires its handlers in the same way.
     ''' </summary>
-    Friend WithEvents searchDropdown As EditorButton
+    Friend WithEvents searchDropdown As New EditorButton("searchDropdown")
     Friend WithEvents m_ClearButton As EditorButton
     Friend WithEvents m_SaveButton As EditorButton
     Friend WithEvents m_ultraGrid As UltraGrid

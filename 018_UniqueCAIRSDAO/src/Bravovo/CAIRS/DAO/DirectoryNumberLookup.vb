@@ -156,7 +156,7 @@ Namespace Global.Unique.CAIRS.DAO
             srchGrp = GetSearchGroup(siteGuid, switchGuid, groupGuid)
 
             'ONLY UnReserved numbers.
-            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number.ToString, "=", "Unassigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
+            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Status.ToString, "=", "Unassigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
 
             ' An empty GUID adds no record filter.
             If recordGuid <> Guid.Empty Then
@@ -200,7 +200,7 @@ Namespace Global.Unique.CAIRS.DAO
             srchGrp = GetSearchGroup(siteGuid, switchGuid, groupGuid)
 
             'ONLY Reserved numbers.
-            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number.ToString, "=", "Assigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
+            srchGrp.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Status.ToString, "=", "Assigned", DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
 
             ' The raw hashtable value is passed as the filter value here.
             If modState.HashTable.Contains("GUID") Then
@@ -294,7 +294,7 @@ Namespace Global.Unique.CAIRS.DAO
             cmd.AddRawSQLText(" AND ")
             cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.NumberPlanGUID.ToString, "=", groupGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Directory_Number.ToString, "=", "Unassigned", DbType.String)
+            cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Status.ToString, "=", "Unassigned", DbType.String)
             cmd.AddRawSQLText(" AND ")
             ' Rows with Status 2 are left out even when they are Unassigned.
             cmd.AddSQLExpression(Common.Schema.View.DirNumAvailableBySwitchAndSite.Fields.Status.ToString, "<>", 2, DbType.Int32)
@@ -337,7 +337,7 @@ Namespace Global.Unique.CAIRS.DAO
             cmd.AddRawSQLText(" AND ")
             cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.NumberPlanGUID.ToString, "=", groupGuid, DbType.Guid)
             cmd.AddRawSQLText(" AND ")
-            cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Directory_Number.ToString, "=", "Unassigned", DbType.String)
+            cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Status.ToString, "=", "Unassigned", DbType.String)
             cmd.AddRawSQLText(" AND ")
             cmd.AddSQLExpression(Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.Status.ToString, "<>", 2, DbType.Int32)
             cmd.AddRawSQLText(" AND (")
