@@ -27,10 +27,10 @@ Partial Public Class ConfiguredSetDevice
         If Me.Buttons Is Nothing Then Exit Sub
 
         Dim numbers = From r In Me.Buttons.Select()
-                      Where Not r.RowState = DataRowState.Deleted AndAlso Not DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False)), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Cpu
-                      Select Button_Number = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)), Integer),
-                             Button_Type = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), ButtonType),
-                             Button_Channel = DirectCast(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel, False)), Integer)
+                      Where Not r.RowState = DataRowState.Deleted AndAlso Not CType(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, False)), Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType) = Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Cpu
+                      Select Button_Number = CType(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)), Integer),
+                             Button_Type = CType(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), ButtonType),
+                             Button_Channel = CType(r(_confSetButton.Fn(Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel, False)), Integer)
         Dim number As String
 
         For Each btn In numbers

@@ -52,6 +52,8 @@ Namespace ControlUtilities
                 combo.ValueMember = KeyColumn(table).ColumnName
                 combo.DisplayMember = TextColumn(table).ColumnName
                 combo.DataSource = table
+                ' The list action needs a group: the first one is chosen until the user picks another.
+                If combo.Rows.Count > 0 Then combo.SelectedRow = combo.Rows(0)
             End Set
         End Property
 
@@ -91,6 +93,8 @@ Namespace ControlUtilities
             Else
                 m_gridDataSource.HashTable(m_groupKey) = groupValue
             End If
+            ' The list actions add their "DataSet" to the ModelState: the one of the last search goes first.
+            m_gridDataSource.HashTable.Remove("DataSet")
             WinController.TransferControl(m_gridDataSource)
             m_loaded = True
             ShowRows(FirstTable(m_gridDataSource))
@@ -105,7 +109,8 @@ Namespace ControlUtilities
         End Sub
 
         Private Sub GroupComboBox_RowSelected(ByVal sender As Object, ByVal e As RowSelectedEventArgs)
-            If m_gridDataSource IsNot Nothing Then RunSearch()
+            ' Setting the list clears the choice (no row): there is no group to search then.
+            If m_gridDataSource IsNot Nothing AndAlso e.Row IsNot Nothing Then RunSearch()
         End Sub
 
         Private Sub GridDropDownSelector_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
