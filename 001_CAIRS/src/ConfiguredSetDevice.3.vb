@@ -83,7 +83,8 @@ Partial Public Class ConfiguredSetDevice
         End If
         'Make update
         If btnNumber = PrimaryKey AndAlso btnType = 0 AndAlso btnChannel = 0 Then 'Column of primary button needs mirroring to main tables
-            If DeviceTbl.Columns.Contains(colName) Then
+            ' GUID is left out, as in the device-to-button mirror: the button's GUID is not the set's.
+            If colName <> "GUID" AndAlso DeviceTbl.Columns.Contains(colName) Then
                 If DeviceRow(colName) IsNot DBNull.Value Then
                     If value IsNot DBNull.Value Then
                         Dim newValue = ConversionHelp.GetTFromObject(value, DeviceTbl.Columns(colName).DataType)
@@ -182,6 +183,7 @@ Partial Public Class ConfiguredSetDevice
 
     Private Sub AddDefaultButtonFields(ByVal btnNumber As Integer, btnType As SetTypeButton.ButtonType, newBtn As DataRow)
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGUID)) = Guid.NewGuid
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.GUID)) = newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGUID))
         ' A new button starts as its own group, because its associated group guid equals its
         ' own guid.
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.AssociatedSetGroupButtonGuid)) = newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.SetButtonGUID))
@@ -192,6 +194,7 @@ Partial Public Class ConfiguredSetDevice
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Appearance_Type)) = "Single"
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Appearance)) = 0
         newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.Blank)) = False
+        newBtn(_confSetButton.Fn(ConfiguredSetButton.Fields.ParentButtonType)) = btnType
     End Sub
 
     ''' <summary>
@@ -237,12 +240,14 @@ Partial Public Class ConfiguredSetDevice
             AddDefaultButtonFields(btnNumber, btnType, newRow)
             newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.DirectoryLineGUID)) = Guid.NewGuid
             AddDirectoryLinePropertiesGuid(newRow)
+            ' A new line is published as the system's default publish option, as the primary number of a new set is.
+            newRow(_confSetButton.Fn(ConfiguredSetButton.Fields.Publishing)) = CType(Unique.Framework.SystemSetting.LoadStandard.GetString("Default_Publish_Option"), DirectoryLine.Publish_Options)
             ' This runs before Rows.Add, so the copied values raise no scripts and no sync.
             ' The test is against the lowest button number, but the values come from the
             ' PrimaryKey button.
             If btnNumber <> GetLowestButtonNumber() Then 'Copy the directory line properties of the primary number
 
-                Dim directoryLinePropertyFields = From f As DBField In _confSetButton.ViewFields Where f.TableName = "DirectoryLineProperties" Select f.PermName
+                Dim directoryLinePropertyFields = From f As DBField In _confSetButton.ViewFields Where f.TableName = "DirectoryLineProperties" Select f.NameInView
                 Dim defaultNumber = GetButton(PrimaryKey, 0, 0)
                 For Each fieldName In directoryLinePropertyFields
                     newRow(fieldName) = defaultNumber(fieldName)

@@ -515,7 +515,7 @@ Partial Public Class ConfiguredSetDevice
             SetDeviceValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetDevice.Fields.Primary_Number_Button, minButton, False)
 
             'Renumber every button so that the numbers start at the lowest button. 
-            For Each row As DataRow In Buttons.Select().OrderBy(Function(p) p.Field(Of Integer)(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False))).ThenBy(Function(p) p.Field(Of Integer)(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel, False)))
+            For Each row As DataRow In Buttons.Select().OrderBy(Function(p) CInt(p(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)))).ThenBy(Function(p) CInt(p(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel, False))))
 
                 Dim buttonNumber = CInt(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number, False)))
                 Dim btnType = CType(row(ConfSetButtonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Type, False)), Unique.DTO.Table.SetTypeButton.ButtonType)

@@ -376,7 +376,7 @@ Public Class ConfiguredSetButton
             Dim dirLineFields As IEnumerable(Of Utilities.DBField) = From f In confSetBtnSchema.ViewFields Where f.TableName = dirLineSch.TableName
             For Each field As Utilities.DBField In dirLineFields
                 If field.PermName = "GUID" Then
-                    dirLineProp(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID, False))
+                    dirLineProp(field.PermName) = btn(confSetBtnSchema.Fn(Schema.View.ConfiguredSetButton.Fields.DirLinePropsGUID, False))
                 Else
                     dirLineProp(field.PermName) = btn(field.PermName)
                 End If
@@ -392,6 +392,8 @@ Public Class ConfiguredSetButton
                 dirLine(field.PermName) = btn(field.PermName)
             End If
         Next
+        ' As for the group members, the line's link to its set button comes from the button's GUID.
+        dirLine(dirLineSchema.Fn(Schema.DirectoryLine.Fields.SetButtonGUID, False)) = btn("GUID")
     End Sub
 
     Private Sub InsertButton(ByVal btn As DataRow, ByVal btnRow As DataRow)

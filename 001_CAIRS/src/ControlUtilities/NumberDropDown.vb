@@ -248,11 +248,11 @@ Namespace ControlUtilities
             Dim number As String = e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Directory_Number.ToString).ToString
             Dim originalDataSource As Object = Me.m_relatedGrid.DataSource
             Dim dirLineGuid As Guid
-            Dim takenDate As Nullable(Of Date) = ConvHelper.TryDate(e("Taken_Dt"))
+            Dim takenDate As Nullable(Of Date) = ConvHelper.TryDate(e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Date_Last_Deleted.ToString))
             If takenDate.HasValue Then
-                Dim reuseMonths As Integer = ConvHelper.TryInteger(e("Reuse_Months"), 0)
+                Dim reuseMonths As Integer = ConvHelper.TryInteger(e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Months_Before_Reuse.ToString), 0)
                 If reuseMonths > 0 Then
-                    ' The reuse limit is the taken date plus Reuse_Months. A number taken four
+                    ' The reuse limit is the taken date plus Months_Before_Reuse. A number taken four
                     ' months ago under a six month policy gives a date two months ahead, so the
                     ' prompt appears. A missing taken date, or zero or unreadable months, skips
                     ' the check.
@@ -278,9 +278,9 @@ Namespace ControlUtilities
                         ' A non-Assigned row, or a failed cast here, leaves dirLineGuid as
                         ' Guid.Empty. With m_setDirLineGuid set, that empty Guid is what reaches
                         ' the drop-down and the cell.
-                        dirLineGuid = CType(e("NUM_DIR_LINE_GUID"), Guid)
-                        If Not e("LINETYPE_CID") Is DBNull.Value Then
-                            originatingType = SetTypeBO.GetCategoryName(CType(e("LINETYPE_CID"), Integer))
+                        dirLineGuid = CType(e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.DirectoryLineGUID.ToString), Guid)
+                        If Not e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Originating_Type.ToString) Is DBNull.Value Then
+                            originatingType = SetTypeBO.GetCategoryName(CType(e(Unique.CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSite.Fields.Originating_Type.ToString), Integer))
                         End If
                     Catch iEx As InvalidCastException
                         originatingType = "None"
