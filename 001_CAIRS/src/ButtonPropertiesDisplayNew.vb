@@ -365,7 +365,7 @@ Partial Public Class ButtonPropertiesDisplayNew
     Me.SelectedAppearance = app
 
     ' Change the dataview filter
-    Dim filter As String = String.Concat(Schema.SetButton.Fields.BnNumber.ToString, "=", Me.SelectedAppearance.ButtonNumber, " AND ", Schema.SetButton.Fields.BnButtonType.ToString, "=", CInt(Me.SelectedAppearance.ButtonType))
+    Dim filter As String = String.Concat(Schema.SetButton.Fields.Button_Number.ToString, "=", Me.SelectedAppearance.ButtonNumber, " AND ", Schema.SetButton.Fields.Button_Type.ToString, "=", CInt(Me.SelectedAppearance.ButtonType))
     Me.amcDisplay.DisplayView.RowFilter = filter
 
     ' Change the display 

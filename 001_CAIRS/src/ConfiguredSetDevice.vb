@@ -235,7 +235,7 @@ Partial Public Class ConfiguredSetDevice
     Public Property AssignmentGuid As Guid
 
     Public Const FEATURES As String = "Features"
-    Private ReadOnly _customScriptFields As String() = {View.ConfiguredSetDevice.Fields.SetTypeGUID.ToString, View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID.ToString, View.ConfiguredSetDevice.Fields.SetTemplateGUID.ToString, View.ConfiguredSetDevice.Fields.PortGUID.ToString, View.ConfiguredSetButton.Fields.NumberPlanListingGUID.ToString, View.ConfiguredSetButton.Fields.CallPickUpGroupGUID.ToString, View.ConfiguredSetButton.Fields.IntercomGroupGUID.ToString, View.ConfiguredSetButton.Fields.AcdGroupGUID.ToString}
+    Private ReadOnly _customScriptFields As String() = {FEATURES, View.ConfiguredSetDevice.Fields.SetTypeGUID.ToString, View.ConfiguredSetDevice.Fields.FeatureKeyMapGUID.ToString, View.ConfiguredSetDevice.Fields.SetTemplateGUID.ToString, View.ConfiguredSetDevice.Fields.PortGUID.ToString, View.ConfiguredSetButton.Fields.NumberPlanListingGUID.ToString, View.ConfiguredSetButton.Fields.CallPickUpGroupGUID.ToString, View.ConfiguredSetButton.Fields.IntercomGroupGUID.ToString, View.ConfiguredSetButton.Fields.AcdGroupGUID.ToString}
     Private _newMultilineHuntSet As Boolean
 #End Region
 

@@ -368,6 +368,8 @@ Partial Public Class ConfiguredSetDevice
     msBegin.HashTable("PrimaryBilledName") = p_modelState.HashTable("PrimaryBilledName")
     msBegin.HashTable("BilledAssignment_GUID") = p_modelState.HashTable("BilledAssignment_GUID")
     eSetMain.ProcessRequest(msBegin, m_UserPrivs)
+    ' The new set's assignment, the record the set lists and its connectivity hang on, unless the caller asks for none.
+    If Not ConvHelper.TryBoolean(p_modelState.HashTable("DoNotAddAssignmentRecord"), False) Then AddSetAssignment(p_modelState, CType(devRow("GUID"), System.Guid))
 
 
     ' Buttons are inserted only after the SetMain insert request has returned.
@@ -381,6 +383,31 @@ Partial Public Class ConfiguredSetDevice
       p_modelState.HashTable("AddNewComponentOnWO") = True
     End If
 
+  End Sub
+
+  ''' <summary>
+  ''' Adds the set's Assignment row ("AssignmentGUID" when the caller chose it) unless the set has one.
+  ''' </summary>
+  Private Shared Sub AddSetAssignment(ByVal p_modelState As ModelState, ByVal setGuid As System.Guid)
+    Dim helper As New DAOHelper(Nothing, Nothing)
+    Dim count As New DAOHelper.DAOCommandBuilder(helper)
+    count.AddRawSQLText("SELECT COUNT(*) FROM Assignment WHERE ")
+    count.AddSQLExpression(Schema.Assignment.Fields.SetGUID.ToString, "=", setGuid, DbType.Guid)
+    Using comm As DbCommand = count.BuildDbCommand(True)
+      If Convert.ToInt32(helper.DB.ExecuteScalar(comm)) > 0 Then Return
+    End Using
+    Dim assignmentGuid As System.Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("AssignmentGUID"))
+    If assignmentGuid = System.Guid.Empty Then assignmentGuid = System.Guid.NewGuid
+    Dim insert As New DAOHelper.DAOCommandBuilder(helper)
+    insert.AddRawSQLText("INSERT INTO Assignment (GUID, SetGUID) VALUES (")
+    insert.AddSQLParameter(Schema.Assignment.Fields.GUID.ToString, assignmentGuid, DbType.Guid)
+    insert.AddRawSQLText(", ")
+    insert.AddSQLParameter(Schema.Assignment.Fields.SetGUID.ToString, setGuid, DbType.Guid)
+    insert.AddRawSQLText(")")
+    Using comm As DbCommand = insert.BuildDbCommand(True)
+      helper.DB.ExecuteNonQuery(comm)
+    End Using
+    p_modelState.HashTable("AssignmentGUID") = assignmentGuid
   End Sub
 
   Protected Sub InsertWOComponentRec(ByVal p_modelState As ModelState)
