@@ -347,9 +347,9 @@ Public Class PortGroup
         Dim search As New Unique.Utilities.Search.Group(SearchOperator.[AND])
         search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortGroup.Fields.SwitchGUID.ToString, "=", switchGuid, DbType.Guid))
         search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.PortGroup.Fields.SiteGUID.ToString, "=", siteGuid, DbType.Guid))
-        ' Card category filtering is built elsewhere against the view's Port_CID and
-        ' For_Shelf_Card columns.
-        search.AddGroupToSearch(PortAvailableBySwitchAndSite.CardTypeSearchByCategory(category, Schema.View.PortGroupBySiteAndSwitch.Fields.Port_CID.ToString, Schema.View.PortGroupBySiteAndSwitch.Fields.For_Shelf_Card.ToString))
+        ' Card category filtering is built elsewhere against the view's Card_Type and
+        ' Multi_Mode_Service_Type columns.
+        search.AddGroupToSearch(PortAvailableBySwitchAndSite.CardTypeSearchByCategory(category, Schema.View.PortGroupBySiteAndSwitch.Fields.Card_Type.ToString, Schema.View.PortGroupBySiteAndSwitch.Fields.Multi_Mode_Service_Type.ToString))
         Dim ds As DataSet = MyBase.DoList_WithSearch(modState, search, "PortGroup.ListBySiteAndSwitch")
         modState.HashTable.Add("DataSet", ds)
     End Sub
