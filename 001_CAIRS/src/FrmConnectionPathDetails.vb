@@ -30,13 +30,13 @@ Public Class FrmConnectionPathDetails
 
   Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As System.Guid) As Boolean
     Dim dsHash As System.Data.DataSet = DirectCast(m_modelState.HashTable("DataSet"), System.Data.DataSet)
-    Dim assignmentGuid As System.Guid = DirectCast(dsHash.Tables("ConnectionPath").Rows(0)(ConnectionPath.Fields.AssignmentGuid.ToString), _
+    Dim connectionGroupGuid As System.Guid = DirectCast(dsHash.Tables("ConnectionPath").Rows(0)(ConnectionPath.Fields.ConnectionGroupGUID.ToString), _
                                                    Global.System.Guid)
-    ' Default ribbon state: the path's own AssignmentGuid goes in as a Circuit assignment. It
-    ' stays when the assignment table is missing, has no rows, or its first row has no non-null
-    ' GUID. This needs the ConnectionPath table to have a row 0 with a non-null AssignmentGuid, or
+    ' Default ribbon state: no assignment to launch, and the path's connection group as the record
+    ' the Connection button opens. It stays when the assignment table is missing, has no rows, or
+    ' its first row has no non-null GUID. This needs the ConnectionPath table to have a row 0, or
     ' the DirectCast throws.
-    m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Circuit, System.Guid.Empty, assignmentGuid)
+    m_frmMain.SetLaunchRibbonAssignment(AssignmentList.AssignmentType.Circuit, System.Guid.Empty, connectionGroupGuid)
     Dim assignmentData As New AssignmentListData
     If dsHash.Tables.Contains(assignmentData.TableOrViewName) Then
       Dim assignmentTable As System.Data.DataTable = dsHash.Tables(assignmentData.TableOrViewName)

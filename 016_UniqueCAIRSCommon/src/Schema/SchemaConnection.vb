@@ -160,7 +160,6 @@ Namespace Schema
             BlockAddition
             PathUsage
             PathName
-            AssignmentGuid
             BoxDetailGUID
             Connection1
             Guid_ConnectionGroup
