@@ -19,10 +19,10 @@ Public Class FrmBuildingConnectivityReport
   End Function
 
   Public Overrides Sub EditRecord(ByVal rowManager As UniqueRowManager)
-    Dim lClli = rowManager.RelatedDataRow(View.ConnectivityReportView.Fields.CLLI.ToString)
-    Dim lSetGuid = rowManager.RelatedDataRow(View.ConnectivityReportView.Fields.SetGuid.ToString)
-    ' A row without a CLLI value opens circuit settings for the row's set GUID. Otherwise the CLLI
-    ' value is used as a Guid to open the set record.
+    Dim lClli = rowManager.RelatedDataRow(View.ConnectivityReportView.Fields.SetGUID.ToString)
+    Dim lSetGuid = rowManager.RelatedDataRow(View.ConnectivityReportView.Fields.CircuitGUID.ToString)
+    ' A row without a set (SetGUID) opens circuit settings for the row's CircuitGUID. Otherwise the
+    ' set record is opened by its SetGUID.
     If lClli.Equals(System.DBNull.Value) Then
       Dim _spawnForm = New Frm_SettingsCircuitMain(Nothing, 0L, Nothing)
       _spawnForm.ShowForm(CType(lSetGuid, Guid))

@@ -21,11 +21,11 @@ Public Class FrmConnectionConnectivityReport
 	End Function
 
 	Public Overrides Sub EditRecord(ByVal rowManager As CAIRS.ControlUtilities.GridTreeController.UniqueRowManager)
-		' A row with no Set_Guid is handled as a bare circuit and opened in the circuit form.
-		' Otherwise the equipment set form is opened. In the circuit case Circuit_Guid must hold a
+		' A row with no SetGUID is handled as a bare circuit and opened in the circuit form.
+		' Otherwise the equipment set form is opened. In the circuit case CircuitGUID must hold a
 		' value, since CType to Guid fails on DBNull.
-		Dim setGuid As Object = rowManager.RelatedDataRow.Item(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.Set_Guid.ToString)
-		Dim circuitGuid As Object = rowManager.RelatedDataRow.Item(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.Circuit_Guid.ToString)
+		Dim setGuid As Object = rowManager.RelatedDataRow.Item(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.SetGUID.ToString)
+		Dim circuitGuid As Object = rowManager.RelatedDataRow.Item(Unique.CAIRS.Common.Schema.View.ConnectivityReportView.Fields.CircuitGUID.ToString)
 		If setGuid.Equals(DBNull.Value) Then
 			Dim frm As New Frm_SettingsCircuitMain(Nothing)
 			frm.ShowForm(CType(circuitGuid, System.Guid))

@@ -124,12 +124,7 @@ Partial Public Class View
             Next_Terminal
             Next_Connection
             Next_Path
-            CLLI
             SetGUID
-            InventoryModuleGuid
-            Set_Guid
-            Circuit_Guid
-            Dedicated_Plant_ID
             Circuit_Name
             Segment_Number
             Directory_Number
