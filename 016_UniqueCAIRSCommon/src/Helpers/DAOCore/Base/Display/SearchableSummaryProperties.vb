@@ -155,7 +155,7 @@ Namespace Helpers.DAOCore.Base.Display
           If oVal Is DBNull.Value Then
             grp.AddItemToSearch(New Unique.Utilities.Search.Item(s.FieldExpression, _
                                                                  " IS ", _
-                                                                DBNull.Value))
+                                                                DBNull.Value, DbType.Object))
           ElseIf oVal.GetType Is GetType(String) Then
             grp.AddItemToSearch(New Unique.Utilities.Search.Item(s.FieldExpression, _
                                                                  "=", _
@@ -163,7 +163,7 @@ Namespace Helpers.DAOCore.Base.Display
           Else
             grp.AddItemToSearch(New Unique.Utilities.Search.Item(s.FieldExpression, _
                                                                 "=", _
-                                                                oVal))
+                                                                oVal, Unique.Utilities.Search.DBTypeConverter.ConvertToDbType(oVal.GetType())))
           End If
 
         Next
