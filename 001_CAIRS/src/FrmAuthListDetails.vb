@@ -11,7 +11,6 @@ Public Class FrmAuthListDetails
     Inherits FrmGenericListDetails
 
     Private ReadOnly m_accountGuid As System.Guid
-    Private m_loadingAccountCodes As Boolean
 
     Public Sub New(ByVal accountGuid As System.Guid)
         MyBase.New(New UniqueActionSet("AuthorizationCodes.LIST.AuthToBillingAccount", Nothing, Nothing, Nothing, Nothing, "Authorization Codes"), True, True)
@@ -21,20 +20,11 @@ Public Class FrmAuthListDetails
         InitializeComponent()
     End Sub
 
-    ''' <summary>
-    ''' Loads the account's codes. The base list load comes back here, so the account's criteria
-    ''' are handed to it once and the inner call loads.
-    ''' </summary>
+    ''' <summary>Loads the account's codes: the account's criteria are handed to the base list load.</summary>
     Public Overrides Function LoadList() As Boolean
-        If m_loadingAccountCodes Then Return MyBase.LoadList()
-        m_loadingAccountCodes = True
-        Try
-            Dim searchParameters As New List(Of UniqueModelStateItem)
-            searchParameters.Add(New UniqueModelStateItem("SearchController_SearchGroup", GetSearchGroup(), DbType.Object))
-            Return MyBase.LoadList(searchParameters)
-        Finally
-            m_loadingAccountCodes = False
-        End Try
+        Dim searchParameters As New List(Of UniqueModelStateItem)
+        searchParameters.Add(New UniqueModelStateItem("SearchController_SearchGroup", GetSearchGroup(), DbType.Object))
+        Return MyBase.LoadList(searchParameters)
     End Function
 
     ''' <summary>Only the codes of the account (the view's GUID is the billing account's).</summary>

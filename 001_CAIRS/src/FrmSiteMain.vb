@@ -81,6 +81,8 @@ Public Class FrmSiteMain
             Select Case actionKey
                 Case CustomKeys.ViewDetails
                     ShowDetailsFromRibbon()
+                Case Else
+                    MyBase.ManageCustomActions(sender, e)
             End Select
 
         Catch ex As Exception

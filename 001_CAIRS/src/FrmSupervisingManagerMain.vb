@@ -133,7 +133,7 @@ Public Class FrmSupervisingManagerMain
     ''' manager being edited.
     ''' </summary>
     Private Sub AfterRowAdded_CustomerCode(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.AfterRowAddedEventArgs)
-        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SupervisingManagerCustomerCodeAssoc.Fields.GUIDSupervisingManager.ToString(), GuidFieldValue)
+        e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.SupervisingManagerCustomerCodeAssoc.Fields.SupervisingManagerGUID.ToString(), GuidFieldValue)
 
     End Sub
 

@@ -57,12 +57,27 @@ Public Class CAIRSMainFormBase
         CreateAndShowSubForm(subForm, Function() New T())
     End Sub
 
-    ''' <summary>Shows a sub form kept in a field, creating it with createForm when the field holds none or a closed one.</summary>
+    ''' <summary>
+    ''' Shows a sub form kept in a field, creating it with createForm and loading it (LoadSubForm) when the
+    ''' field holds none or a closed one; a form that fails to load is disposed, the field cleared, and not shown.
+    ''' </summary>
     Protected Sub CreateAndShowSubForm(Of T As Form)(ByRef subForm As T, ByVal createForm As Func(Of T))
-        If subForm Is Nothing OrElse subForm.IsDisposed Then subForm = createForm()
+        If subForm Is Nothing OrElse subForm.IsDisposed Then
+            subForm = createForm()
+            If Not LoadSubForm(subForm) Then
+                subForm.Dispose()
+                subForm = Nothing
+                Exit Sub
+            End If
+        End If
         ShowSubForm(subForm)
         subForm.BringToFront()
     End Sub
+
+    ''' <summary>Loads a sub form created by CreateAndShowSubForm before it is shown (a window without a record has nothing to load it with); False: it failed.</summary>
+    Protected Overridable Function LoadSubForm(ByVal subForm As Form) As Boolean
+        Return True
+    End Function
 
     ''' <summary>The form that is printed: the active MDI child, else this window.</summary>
     Protected Function PrintChildForm() As Form

@@ -452,6 +452,21 @@ Partial Public Class FrmGenericEditMain
         ShowDetails(False)
     End Sub
 
+    ''' <summary>
+    ''' A sub form made by CreateAndShowSubForm is loaded with the record, as the windows' other views are
+    ''' before they are shown; when that fails the details come back.
+    ''' </summary>
+    Protected Overrides Function LoadSubForm(ByVal subForm As Form) As Boolean
+        Dim dataForm As IStandardReadOnlyDataForm = TryCast(subForm, IStandardReadOnlyDataForm)
+        If dataForm Is Nothing Then Return True
+        Dim listForm As FrmGenericListDetails = TryCast(subForm, FrmGenericListDetails)
+        If listForm IsNot Nothing Then listForm.FormDisplayOption = FormDisplayOption
+        If Me.IsMdiContainer Then subForm.MdiParent = Me
+        If dataForm.LoadData(GuidFieldValue) Then Return True
+        ShowDetailsAltFormFailed()
+        Return False
+    End Function
+
     ''' <summary>Shows the change history of the record in place of the details.</summary>
     Protected Overridable Sub ShowHistory()
         If Not RecordExistsVerification() Then

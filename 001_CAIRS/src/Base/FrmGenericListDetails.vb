@@ -133,27 +133,29 @@ Public Class FrmGenericListDetails
 
     ''' <summary>Loads the list with the parent record and criteria of the last load.</summary>
     Public Overridable Function LoadList() As Boolean
+        Return LoadTree()
+    End Function
+
+    ''' <summary>
+    ''' Loads the records the criteria select (and the parent record's, when one was given). It does not
+    ''' come back through LoadList(): the forms that override LoadList() hand their criteria on here.
+    ''' </summary>
+    Public Overridable Function LoadList(ByVal customParameters As List(Of UniqueModelStateItem)) As Boolean
+        m_customParameters = customParameters
+        Return LoadTree()
+    End Function
+
+    ''' <summary>A new tree, loaded with the criteria and the parent record of the last load.</summary>
+    Private Function LoadTree() As Boolean
         Try
             NewTreeController()
-            Dim loaded As Boolean
-            If m_customParameters IsNot Nothing Then
-                loaded = m_treeController.LoadData(m_customParameters)
-            Else
-                loaded = m_treeController.LoadData(m_searchGuid)
-            End If
-            If Not loaded Then Return False
+            If Not m_treeController.LoadData(m_customParameters, m_searchGuid) Then Return False
             Return LoadList_AfterDataLoaded()
         Catch ex As Exception
             GridControl1.ClearGridContents("An error occurred while loading the data for this form", True)
             DisplayMessage.ShowErrorForm(Me, ex)
             Return False
         End Try
-    End Function
-
-    ''' <summary>Loads the records the criteria select.</summary>
-    Public Overridable Function LoadList(ByVal customParameters As List(Of UniqueModelStateItem)) As Boolean
-        m_customParameters = customParameters
-        Return LoadList()
     End Function
 
     ''' <summary>Loads the records of a parent; useToLimitDropdownResults also limits the rows' drop-downs to the parent.</summary>

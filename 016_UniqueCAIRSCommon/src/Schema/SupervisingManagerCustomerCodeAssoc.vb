@@ -103,7 +103,6 @@ Partial Public Class SupervisingManagerCustomerCodeAssoc
         GUID
         SupervisingManagerGUID
         CustomerCodeGUID
-        GUIDSupervisingManager
     End Enum
 End Class
 
