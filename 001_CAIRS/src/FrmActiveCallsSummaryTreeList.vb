@@ -80,11 +80,11 @@ Public Class FrmActiveCallsSummaryTreeList
             returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.SiteGUID.ToString(), "=", m_siteGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         End If
         If m_BillingAccountGUID <> Guid.Empty Then
-            returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.BillingAccountGUID.ToString(), "=", m_BillingAccountGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+            returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.BACGUID.ToString(), "=", m_BillingAccountGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         ElseIf m_OrganizationGUID <> Guid.Empty Then
-            returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.OrganizationGUID.ToString(), "=", m_OrganizationGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
+            returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.OrgGUID.ToString(), "=", m_OrganizationGUID, DbType.Guid, "", Utilities.Search.SimpleSqlFunctionType.None))
         ElseIf m_ExtensionNumber <> String.Empty Then
-            returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.TelephoneExtension.ToString(), "=", m_ExtensionNumber, DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
+            returnValue.AddItemToSearch(New Utilities.Search.Item(Unique.CAIRS.Common.Schema.CallRecord.Fields.Extension.ToString(), "=", m_ExtensionNumber, DbType.String, "", Utilities.Search.SimpleSqlFunctionType.None))
         End If
 
         Return returnValue
@@ -93,7 +93,7 @@ Public Class FrmActiveCallsSummaryTreeList
         Dim paramList As New List(Of Utilities.UniqueModelStateItem)
         ' Built at load time, so property values set before LoadList apply to the top rows.
         paramList.Add(New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False))
-        paramList.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", Schema.CallRecord.Fields.CallType.ToString(), DbType.String, False))
+        paramList.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", Schema.CallRecord.Fields.Call_Type.ToString(), DbType.String, False))
         Return MyBase.LoadList(paramList)
     End Function
     Private Sub CreateTreeControllerChildBands(ByVal treeController As UniqueGridTreeController)
@@ -102,7 +102,7 @@ Public Class FrmActiveCallsSummaryTreeList
         Dim childBand = treeController.PrimaryBand.AddChildBand(New ControlUtilities.Generic.UniqueActionSet("ActiveCalls.LIST", Nothing, Nothing, Nothing, Nothing, Nothing), False)
         childBand.BandCaption = "Call Type"
         childBand.BandCaptionVisible = Infragistics.Win.DefaultableBoolean.False
-        Dim callTypeGroupField As String = ViewGroupRelatedColumn(Schema.CallRecord.Fields.CallType.ToString())
+        Dim callTypeGroupField As String = ViewGroupRelatedColumn(Schema.CallRecord.Fields.Call_Type.ToString())
         ' Passes the parent row's call type so each child band lists only calls of that type.
         childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", callTypeGroupField, DbType.String, False))
         childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem(callTypeGroupField, callTypeGroupField))

@@ -113,7 +113,7 @@ Public Class RecordWindowTabsTests
             tab.LoadList()
             Dim model As Unique.Utilities.ModelState = tab.Loads.Models.Single()
             Dim search = DirectCast(model.HashTable("SearchController_SearchGroup"), Unique.Utilities.Search.Group)
-            Assert.Contains(search.Items.Cast(Of Unique.Utilities.Search.Item), Function(i) i.FieldName.EndsWith("OrganizationGUID") AndAlso organization.Equals(i.ParameterValue))
+            Assert.Contains(search.Items.Cast(Of Unique.Utilities.Search.Item), Function(i) i.FieldName.EndsWith("OrgGUID") AndAlso organization.Equals(i.ParameterValue))
         End Using
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class FrmGenericEditMain
         End Get
     End Property
     Protected WithEvents m_frmDetails As FrmGenericEditDetails
-    Protected m_frmHistory As FrmGenericEditDetails
+    Protected m_frmHistory As FrmGenericListDetails
     Protected m_detailRecordGUID As Guid
     ''' <summary>The record the window's record was opened under (Guid.Empty: none), and whether the user may change that reference.</summary>
     Protected m_parentRecordGuid As Guid
@@ -467,16 +467,16 @@ Partial Public Class FrmGenericEditMain
         Return False
     End Function
 
-    ''' <summary>Shows the change history of the record in place of the details.</summary>
+    ''' <summary>Shows the history list of the record (its activity log entries) in place of the details.</summary>
     Protected Overridable Sub ShowHistory()
         If Not RecordExistsVerification() Then
             ShowDetailsAltFormFailed()
             Exit Sub
         End If
         If m_frmHistory Is Nothing OrElse m_frmHistory.IsDisposed Then
-            m_frmHistory = New FrmHistoryDetailDetails()
+            m_frmHistory = New FrmActivityLogDetailsByRecord()
             m_frmHistory.MdiParent = Me
-            If Not m_frmHistory.LoadDetails(DetailRecordGUID) Then
+            If Not m_frmHistory.LoadData(DetailRecordGUID) Then
                 m_frmHistory.Dispose()
                 m_frmHistory = Nothing
                 ShowDetailsAltFormFailed()
