@@ -476,7 +476,7 @@ Partial Public Class FrmGenericEditMain
         If m_frmHistory Is Nothing OrElse m_frmHistory.IsDisposed Then
             m_frmHistory = New FrmActivityLogDetailsByRecord()
             m_frmHistory.MdiParent = Me
-            If Not m_frmHistory.LoadData(DetailRecordGUID) Then
+            If Not m_frmHistory.LoadList(HistoryCriteria(DetailRecordGUID)) Then
                 m_frmHistory.Dispose()
                 m_frmHistory = Nothing
                 ShowDetailsAltFormFailed()
@@ -486,6 +486,13 @@ Partial Public Class FrmGenericEditMain
         ShowSubForm(m_frmHistory)
         m_frmHistory.BringToFront()
     End Sub
+
+    ''' <summary>The criteria of the record's history list: the log entries related to the record (the list holds every record's).</summary>
+    Private Shared Function HistoryCriteria(ByVal recordGuid As Guid) As List(Of Unique.Utilities.UniqueModelStateItem)
+        Dim search As New Unique.Utilities.Search.Group
+        search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.UserActivityLogRecordDetailList.Fields.RelatedGUID.ToString(), "=", recordGuid, DbType.Guid))
+        Return New List(Of Unique.Utilities.UniqueModelStateItem) From {New Unique.Utilities.UniqueModelStateItem("SearchController_SearchGroup", search, DbType.Object)}
+    End Function
 
     ''' <summary>True when the record has been saved; else the user is told to save it first.</summary>
     Protected Overridable Function RecordExistsVerification() As Boolean
