@@ -32,7 +32,7 @@ Partial Public Class FrmGenericEditMain
         End Get
     End Property
     Protected WithEvents m_frmDetails As FrmGenericEditDetails
-    Protected m_frmHistory As FrmGenericEditDetails
+    Protected m_frmHistory As FrmGenericListDetails
     Protected m_detailRecordGUID As Guid
     ''' <summary>The record the window's record was opened under (Guid.Empty: none), and whether the user may change that reference.</summary>
     Protected m_parentRecordGuid As Guid
@@ -452,16 +452,31 @@ Partial Public Class FrmGenericEditMain
         ShowDetails(False)
     End Sub
 
-    ''' <summary>Shows the change history of the record in place of the details.</summary>
+    ''' <summary>
+    ''' A sub form made by CreateAndShowSubForm is loaded with the record, as the windows' other views are
+    ''' before they are shown; when that fails the details come back.
+    ''' </summary>
+    Protected Overrides Function LoadSubForm(ByVal subForm As Form) As Boolean
+        Dim dataForm As IStandardReadOnlyDataForm = TryCast(subForm, IStandardReadOnlyDataForm)
+        If dataForm Is Nothing Then Return True
+        Dim listForm As FrmGenericListDetails = TryCast(subForm, FrmGenericListDetails)
+        If listForm IsNot Nothing Then listForm.FormDisplayOption = FormDisplayOption
+        If Me.IsMdiContainer Then subForm.MdiParent = Me
+        If dataForm.LoadData(GuidFieldValue) Then Return True
+        ShowDetailsAltFormFailed()
+        Return False
+    End Function
+
+    ''' <summary>Shows the history list of the record (its activity log entries) in place of the details.</summary>
     Protected Overridable Sub ShowHistory()
         If Not RecordExistsVerification() Then
             ShowDetailsAltFormFailed()
             Exit Sub
         End If
         If m_frmHistory Is Nothing OrElse m_frmHistory.IsDisposed Then
-            m_frmHistory = New FrmHistoryDetailDetails()
+            m_frmHistory = New FrmActivityLogDetailsByRecord()
             m_frmHistory.MdiParent = Me
-            If Not m_frmHistory.LoadDetails(DetailRecordGUID) Then
+            If Not m_frmHistory.LoadList(HistoryCriteria(DetailRecordGUID)) Then
                 m_frmHistory.Dispose()
                 m_frmHistory = Nothing
                 ShowDetailsAltFormFailed()
@@ -471,6 +486,13 @@ Partial Public Class FrmGenericEditMain
         ShowSubForm(m_frmHistory)
         m_frmHistory.BringToFront()
     End Sub
+
+    ''' <summary>The criteria of the record's history list: the log entries related to the record (the list holds every record's).</summary>
+    Private Shared Function HistoryCriteria(ByVal recordGuid As Guid) As List(Of Unique.Utilities.UniqueModelStateItem)
+        Dim search As New Unique.Utilities.Search.Group
+        search.AddItemToSearch(New Unique.Utilities.Search.Item(Schema.View.UserActivityLogRecordDetailList.Fields.RelatedGUID.ToString(), "=", recordGuid, DbType.Guid))
+        Return New List(Of Unique.Utilities.UniqueModelStateItem) From {New Unique.Utilities.UniqueModelStateItem("SearchController_SearchGroup", search, DbType.Object)}
+    End Function
 
     ''' <summary>True when the record has been saved; else the user is told to save it first.</summary>
     Protected Overridable Function RecordExistsVerification() As Boolean
