@@ -115,7 +115,7 @@ Partial Public Class ButtonPropertiesDisplayNew
     'Disable the add number action for virtual buttons
     If Me.ConfiguredSet.SelectedAppearance IsNot Nothing Then
       ' Virtual buttons cannot take a number, even on switch types that allow adding one.
-      If Me.ConfiguredSet.SelectedAppearance.ButtonType = Unique.DTO.Table.SetTypeButton.ButtonType.VirtualButton Then
+      If Me.ConfiguredSet.SelectedAppearance.Appearance = ButtonAppearance.AppearanceType.Virtual Then
         Me.lklAddNumber.Enabled = False
       End If
     End If

@@ -643,7 +643,7 @@ Partial Public Class ConfiguredSet
                         Continue For
                     End If
                     ' is this a virtual button, or some type of appearance entry.
-                    If CByte(dr.Item(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.VirtualButton Then
+                    If CByte(dr.Item(SetTypeVirtualButton.Fields.Button_Type.ToString)) = Unique.DTO.Table.SetTypeButton.ButtonType.Standard Then
                         Dim currentButtonPK As Integer = CInt(dr.Item(SetTypeVirtualButton.Fields.Virtual_Button_Number.ToString))
                         ' The search starts at 1, so keys above 1 never win: keys 5 and 3 give 1,
                         ' and keys 0 and 4 give 0.

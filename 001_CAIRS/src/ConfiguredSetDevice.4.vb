@@ -43,7 +43,7 @@ Partial Public Class ConfiguredSetDevice
             vbParam.HashTable.Item("SetTypeGuid") = GetDeviceValue(SchemaView.ConfiguredSetDevice.Fields.SetTypeGuid, DataRowVersion.Current)
             vbParam.HashTable.Item("SwitchType") = Me.SwitchType
             vbParam.HashTable.Item("ButtonNumber") = lastExistingButton
-            vbParam.HashTable.Item("ButtonType") = ButtonType.VirtualButton
+            vbParam.HashTable.Item("ButtonType") = ButtonType.Standard
             vbParam.SecurityActionKey = "SetManagement.SELECT"
 
             ' The check runs asynchronously with its own completion handler. The pending count is
@@ -124,8 +124,8 @@ Partial Public Class ConfiguredSetDevice
             Buttons.Columns(FEATURES).ReadOnly = False
             Try
                 ' The device row shows the features of its own button, looked up with PrimaryKey
-                ' as the button number, as a virtual button on channel 0.
-                DeviceRow(FEATURES) = GetFeatureDisplayString(PrimaryKey, ButtonType.VirtualButton, 0)
+                ' as the button number, as a standard button on channel 0.
+                DeviceRow(FEATURES) = GetFeatureDisplayString(PrimaryKey, ButtonType.Standard, 0)
 
                 For Each row As DataRow In Buttons.Rows
                     ' Reading a deleted row's current values throws

@@ -120,7 +120,7 @@ Public NotInheritable Class ConfiguredSetEWSD
             _ignoreBtn2 = True
             Dim newBtn2 As DataRow = AddNumberButton(2, SetTypeButton.ButtonType.Standard)
             newBtn2(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.NumberPlanListingGUID)) _
-               = DeviceRow(ConfSetDeviceSchema.Fn(SchemaView.ConfiguredSetDevice.Fields.GUID))
+               = DeviceRow(ConfSetDeviceSchema.Fn(SchemaView.ConfiguredSetDevice.Fields.NumberPlanListingGUID))
             _ignoreBtn2 = False
         End If
     End Sub

@@ -196,7 +196,7 @@ Friend Class EWSDManagement
     ''' </summary>
     Public Sub HandleSetSwitchSpecificFieldNames(ByVal devicePropsGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal buttonPropsGrid As Infragistics.Win.UltraWinGrid.UltraGrid)
         If Not devicePropsGrid Is Nothing Then
-            Dim portCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.SetMain.Fields.Port.ToString)
+            Dim portCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.SetMain.Fields.PortGUID.ToString)
             CType(portCol.Header, Infragistics.Win.UltraWinGrid.ColumnHeader).Caption = My.Resources.Messages.SwitchPortName_EWSD
 
             Dim classOfSvc As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(Common.Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)

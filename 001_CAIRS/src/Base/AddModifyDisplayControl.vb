@@ -512,7 +512,7 @@ Partial Public Class AddModifyDisplayControl
         End Get
     End Property
 
-    ''' <summary>True when every field that may not be empty has a value.</summary>
+    ''' <summary>True when every required field has a value.</summary>
     Public Function AllRequiredFieldsHaveValue() As Boolean
         Return MissingRequiredFields().Count = 0
     End Function
@@ -523,7 +523,8 @@ Partial Public Class AddModifyDisplayControl
         If row Is Nothing Then Return missing
         Dim limit As HashSet(Of String) = If(IsValidateParticularFields AndAlso LstLimitFieldVisibility IsNot Nothing, New HashSet(Of String)(LstLimitFieldVisibility, StringComparer.OrdinalIgnoreCase), Nothing)
         For Each dc As DataColumn In row.Table.Columns
-            If dc.AllowDBNull OrElse dc.AutoIncrement OrElse dc.DefaultValue IsNot DBNull.Value Then Continue For
+            ' A field is required when its column allows no nulls or is marked required (SetColumnRequired, an admin's display customization).
+            If Not Unique.Utilities.Extenders.DataObject.Properties.ColumnRequired(dc) OrElse dc.AutoIncrement OrElse dc.DefaultValue IsNot DBNull.Value Then Continue For
             If limit IsNot Nothing AndAlso Not limit.Contains(dc.ColumnName) Then Continue For
             If row.IsNull(dc) OrElse (dc.DataType Is GetType(String) AndAlso CStr(row(dc)).Trim() = String.Empty) Then missing.Add(dc.Caption)
         Next

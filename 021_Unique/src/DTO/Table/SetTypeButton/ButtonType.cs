@@ -41,9 +41,7 @@ namespace Unique.DTO.Table.SetTypeButton
 		Other						= 29,
 		// Named by 018 ComparisonBase (a button with no assignment); the next free value.
 		Empty						= 30,
-		// Named by 001 ConfiguredSetDevice (the set type's virtual buttons) and FrmConfSetDetailsNew
-		// (scripts written under the confirmation step); the next free values.
-		VirtualButton				= 31,
+		// Named by 001 FrmConfSetDetailsNew (scripts written under the confirmation step).
 		Confirmation				= 32,
 		// Named by 001 ctlButton (the colour of a panel button by its kind); the next free values.
 		AirTable = 33,
