@@ -24,8 +24,8 @@ Public NotInheritable Class ConfiguredSetEWSD
     End Sub
 
     ''' <summary>
-    ''' The base runs first. Then, for V9100 sets only, the PrimaryKey button's number is copied to
-    ''' the next button.
+    ''' The base runs first. Then, for V9100 sets and a digital set's backset (button 2, which ConvertToDigital adds
+    ''' with button 1's number), the PrimaryKey button's number is copied to the next button.
     ''' </summary>
     Protected Overrides Sub InternalNumberChanged(ByVal btnNumber As Integer, ByVal btnType As SetTypeButton.ButtonType, Optional ByVal btnChannel As Integer = 0)
         MyBase.InternalNumberChanged(btnNumber, btnType, btnChannel)
@@ -43,7 +43,7 @@ Public NotInheritable Class ConfiguredSetEWSD
             numberGuid = GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
         End If
 
-        If btnNumber = PrimaryKey AndAlso Me.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.V9100 Then
+        If btnNumber = PrimaryKey AndAlso (Me.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.V9100 OrElse (Me.SetTypeCategory = Unique.CAIRS.Common.Schema.SetType.CategoryType.Digital AndAlso GetButton(btnNumber + 1, btnType) IsNot Nothing)) Then
             If btn2NumberGuid IsNot DBNull.Value Then
                 newNum = GetButtonValueTranslated(ConfiguredSetButton.Fields.NumberPlanListingGUID, btnNumber, btnType, 0, DataRowVersion.Current)
             End If
