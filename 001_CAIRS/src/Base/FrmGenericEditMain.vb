@@ -639,8 +639,13 @@ Partial Public Class FrmGenericEditMain
         End Select
     End Sub
 
-    Private Sub FrmGenericEditMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        UnlockRecordOnClose()
+    ''' <summary>
+    ''' Releases the lock once every FormClosing handler let the window close: by FormClosed the details
+    ''' form (an MDI child, which holds the record's model state) may already be disposed.
+    ''' </summary>
+    Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
+        MyBase.OnFormClosing(e)
+        If Not e.Cancel Then UnlockRecordOnClose()
     End Sub
 
 #End Region
