@@ -21,6 +21,11 @@ Public Class RecordLockReleaseTests
     Public Class RecordWindow
         Inherits MarshalByRefObject
 
+        ''' <summary>The test's database (LocalSqlServer), which the data layer's helper reads from the domain's configuration.</summary>
+        Public Function ConnectionString() As String
+            Return System.Configuration.ConfigurationManager.ConnectionStrings("LocalSqlServer").ConnectionString
+        End Function
+
         ''' <summary>Shows a record window whose details hold the record as the select locked it, and closes the window.</summary>
         Public Sub OpenAndClose(cs As String, recordGuid As Guid)
             CAIRS.UICore.CoreSettingsManager.Initialize()
@@ -49,10 +54,13 @@ Public Class RecordLockReleaseTests
 
     <Fact>
     Public Sub ClosingTheWindowReleasesTheLockItsRecordTook()
-        ' The test's database (LocalSqlServer), which the data layer's helper reads from the configuration, made afresh.
-        Dim cs As String = System.Configuration.ConfigurationManager.ConnectionStrings("LocalSqlServer").ConnectionString
+        Dim domain As AppDomain = AppDomain.CreateDomain("Record window", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Dim window = DirectCast(domain.CreateInstanceAndUnwrap(GetType(RecordWindow).Assembly.FullName, GetType(RecordWindow).FullName), RecordWindow)
+        Dim cs As String = window.ConnectionString()
         Dim master As String = New SqlConnectionStringBuilder(cs) With {.InitialCatalog = "master"}.ConnectionString
         Dim name As String = New SqlConnectionStringBuilder(cs).InitialCatalog
+        ' The start's test (StartupManagerTests) makes this database afresh as well: no pooled connection outlives it.
+        SqlConnection.ClearAllPools()
         Try
             Execute(master, "DROP DATABASE [" & name & "]")
         Catch ex As SqlException
@@ -73,13 +81,14 @@ Public Class RecordLockReleaseTests
         Next
         Dim recordGuid As Guid = Guid.NewGuid()
         Execute(cs, "INSERT INTO RecordLocking (GUID, Display_or_Table_Name) VALUES ('" & recordGuid.ToString() & "', 'Site.InsertUpdate')")
-        Dim domain As AppDomain = AppDomain.CreateDomain("Record window", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
-            DirectCast(domain.CreateInstanceAndUnwrap(GetType(RecordWindow).Assembly.FullName, GetType(RecordWindow).FullName), RecordWindow).OpenAndClose(cs, recordGuid)
+            window.OpenAndClose(cs, recordGuid)
         Finally
             AppDomain.Unload(domain)
         End Try
-        Assert.Equal(0, CInt(Execute(cs, "SELECT COUNT(*) FROM RecordLocking")))
+        Dim locks As Integer = CInt(Execute(cs, "SELECT COUNT(*) FROM RecordLocking"))
+        SqlConnection.ClearAllPools()
+        Assert.Equal(0, locks)
     End Sub
 
     Private Shared Function SqlType(t As Type) As String
