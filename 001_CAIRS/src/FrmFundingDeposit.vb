@@ -44,19 +44,8 @@ Public Class FrmFundingDeposit
         Return LoadData(parentSearchGuid)
     End Function
 
-    Protected Overrides Sub CreateTreeController_AfterTreeControllerCreated(ByVal treeController As UniqueGridTreeController, ByVal p_actionSet As UniqueActionSet)
-        MyBase.CreateTreeController_AfterTreeControllerCreated(treeController, p_actionSet)
-        AddHandler treeController.AfterRowAdded, AddressOf TreeController_AfterRowAdded
-    End Sub
-
-    Protected Overrides Sub BeforeDisposeTreeController()
-        MyBase.BeforeDisposeTreeController()
-        If TreeController Is Nothing Then Return
-        RemoveHandler TreeController.AfterRowAdded, AddressOf TreeController_AfterRowAdded
-    End Sub
-
     ''' <summary>A new payment is the account's the list was loaded for.</summary>
-    Private Sub TreeController_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs)
+    Private Sub FrmFundingDeposit_AfterRowAdded(ByVal sender As Object, ByVal e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles Me.AfterRowAdded
         e.rowManagerForNewRow.UpdateFieldIfFound(Unique.CAIRS.Common.Schema.BillingAccountFunding.Fields.BillingAccountGUID.ToString(), SearchGuid)
     End Sub
 

@@ -386,15 +386,15 @@ Partial Public Class ConfiguredSetDevice
   End Sub
 
   ''' <summary>
-  ''' Adds the set's Assignment row ("AssignmentGUID" when the caller chose it) unless the set has one.
+  ''' Adds the set's Assignment row ("AssignmentGUID" when the caller chose it) unless the set has one; in tran when given.
   ''' </summary>
-  Private Shared Sub AddSetAssignment(ByVal p_modelState As ModelState, ByVal setGuid As System.Guid)
+  Friend Shared Sub AddSetAssignment(ByVal p_modelState As ModelState, ByVal setGuid As System.Guid, Optional ByVal tran As DbTransaction = Nothing)
     Dim helper As New DAOHelper(Nothing, Nothing)
     Dim count As New DAOHelper.DAOCommandBuilder(helper)
     count.AddRawSQLText("SELECT COUNT(*) FROM Assignment WHERE ")
     count.AddSQLExpression(Schema.Assignment.Fields.SetGUID.ToString, "=", setGuid, DbType.Guid)
     Using comm As DbCommand = count.BuildDbCommand(True)
-      If Convert.ToInt32(helper.DB.ExecuteScalar(comm)) > 0 Then Return
+      If Convert.ToInt32(If(tran Is Nothing, helper.DB.ExecuteScalar(comm), helper.DB.ExecuteScalar(comm, tran))) > 0 Then Return
     End Using
     Dim assignmentGuid As System.Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("AssignmentGUID"))
     If assignmentGuid = System.Guid.Empty Then assignmentGuid = System.Guid.NewGuid
@@ -405,7 +405,7 @@ Partial Public Class ConfiguredSetDevice
     insert.AddSQLParameter(Schema.Assignment.Fields.SetGUID.ToString, setGuid, DbType.Guid)
     insert.AddRawSQLText(")")
     Using comm As DbCommand = insert.BuildDbCommand(True)
-      helper.DB.ExecuteNonQuery(comm)
+      If tran Is Nothing Then helper.DB.ExecuteNonQuery(comm) Else helper.DB.ExecuteNonQuery(comm, tran)
     End Using
     p_modelState.HashTable("AssignmentGUID") = assignmentGuid
   End Sub

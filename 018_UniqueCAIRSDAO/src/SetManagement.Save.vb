@@ -144,7 +144,7 @@ Partial Public Class SetManagement
             setMainDao.ProcessRequest(ms, m_UserPrivs)
             setRow.AcceptChanges()
         End If
-        If isInsert AndAlso Not ConvHelper.TryBoolean(p_modelState.HashTable("DoNotAddAssignmentRecord"), False) Then AddSetAssignment(p_modelState, tran, setGuid)
+        If isInsert AndAlso Not ConvHelper.TryBoolean(p_modelState.HashTable("DoNotAddAssignmentRecord"), False) Then ConfiguredSetDevice.AddSetAssignment(p_modelState, setGuid, tran)
 
         For i As Integer = 1 To SetTables.Length - 1
             SaveTableChanges(p_modelState, ds, SetTables(i)(0), SetTables(i)(1), tran, DataRowState.Added Or DataRowState.Modified)
@@ -207,27 +207,6 @@ Partial Public Class SetManagement
         For Each dr As DataRow In ds.Tables(tableName).Select("", "", If(states = DataRowState.Deleted, DataViewRowState.Deleted, DataViewRowState.Added Or DataViewRowState.ModifiedCurrent))
             dr.AcceptChanges()
         Next
-    End Sub
-
-    ''' <summary>
-    ''' The new set's assignment (the record its connectivity and billing hang on), "AssignmentGUID" when
-    ''' the caller chose it, unless the set has one already.
-    ''' </summary>
-    Private Shared Sub AddSetAssignment(ByVal p_modelState As ModelState, ByVal tran As DbTransaction, ByVal setGuid As Guid)
-        Using cmd As DbCommand = SetCommand(tran, setGuid, "SELECT COUNT(*) FROM Assignment WHERE SetGUID = @SetGUID")
-            If Convert.ToInt32(cmd.ExecuteScalar()) > 0 Then Return
-        End Using
-        Dim assignmentGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("AssignmentGUID"))
-        If assignmentGuid = Guid.Empty Then assignmentGuid = Guid.NewGuid
-        Using cmd As DbCommand = SetCommand(tran, setGuid, "INSERT INTO Assignment (GUID, SetGUID) VALUES (@AssignmentGUID, @SetGUID)")
-            Dim p As DbParameter = cmd.CreateParameter()
-            p.ParameterName = "@AssignmentGUID"
-            p.DbType = DbType.Guid
-            p.Value = assignmentGuid
-            cmd.Parameters.Add(p)
-            cmd.ExecuteNonQuery()
-        End Using
-        p_modelState.HashTable("AssignmentGUID") = assignmentGuid
     End Sub
 
     ''' <summary>The set's port: SetMain's, else its first button's.</summary>
