@@ -4,7 +4,8 @@ Imports WindowsServiceController
 ''' <summary>
 ''' The drop-downs that a new record's screen gets with INSERT.BEGIN: a configuration package offers
 ''' the order work flows (not the trouble ones); a standard directory entry offers the number plans
-''' with their sites and switches, and the plan's listings with their status.
+''' with their sites and switches, and the plan's listings with their status; a work flow custom
+''' field starts with a type, the first its type drop-down offers (Yes/No).
 ''' </summary>
 Public Class RecordBeginDropDownTests
     Implements IClassFixture(Of DaoTestDatabase)
@@ -16,7 +17,8 @@ Public Class RecordBeginDropDownTests
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings",
                         "WorkFlowMain", "ConfigurationPackage", "ConfigurationPackageCategory",
-                        "Switch", "NumberPlanMain", "NumberPlanSiteAssociation", "NumberPlanSwitchAssociation", "NumberPlanListing", "StandardDirectory", "StandardButton", "StandardSetDevice", "StandardDirectorySingleRecord")
+                        "Switch", "NumberPlanMain", "NumberPlanSiteAssociation", "NumberPlanSwitchAssociation", "NumberPlanListing", "StandardDirectory", "StandardButton", "StandardSetDevice", "StandardDirectorySingleRecord",
+                        "WorkFlowCustomField")
     End Sub
 
     Private Function Sql(text As String) As Object
@@ -60,5 +62,15 @@ Public Class RecordBeginDropDownTests
         Dim listingRow As DataRow = ds.Tables("DropDown_NumberPlanListingGUID").Rows.Cast(Of DataRow).Single()
         Assert.Equal(listing, listingRow("ValueKEY"))
         Assert.Equal("Available", listingRow("Status"))
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomFieldStartsWithTheFirstTypeItsDropDownOffers()
+        ' New on the Custom Fields menu: the record editor adds the field's row to this empty table, and the details form reads its Field_Type.
+        Dim ds As DataSet = Begin("WorkFlowCustomField.INSERT.BEGIN")
+
+        Dim type As Object = ds.Tables("WorkFlowCustomField").NewRow()("Field_Type")
+
+        Assert.Equal(Of Object)(CByte(Unique.CAIRS.Common.Schema.WorkFlowCustomField.Type.YesNo), type)
     End Sub
 End Class

@@ -60,7 +60,7 @@ Namespace Schema
             ' Field_Type is stored as a Byte, with its dropdown choices taken from the
             ' WorkFlowCustomField.Type enum. Every value of that enum therefore has to fit in 0 to
             ' 255.
-            Dim fieldTypeField As New DBField(TableName, Fields.Field_Type.ToString(), True, GetType(Byte), 0, DbFieldDefault.None, Nothing, Nothing, DBField.SqlAggregateType.None, "", False, Nothing, False, Nothing, Nothing)
+            Dim fieldTypeField As New DBField(TableName, Fields.Field_Type.ToString(), True, GetType(Byte), 0, DbFieldDefault.Zero, Nothing, Nothing, DBField.SqlAggregateType.None, "", False, Nothing, False, Nothing, Nothing)
             fieldTypeField.DropdownManager = DropdownManagerForCustomFieldType()
             m_DbFields.Add(fieldTypeField)
             Return m_DbFields
