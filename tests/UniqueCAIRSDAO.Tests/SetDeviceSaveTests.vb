@@ -3,8 +3,8 @@ Imports WindowsServiceController
 
 ''' <summary>
 ''' The set window's save (ConfiguredSetDevice.INSERT) with a new set's device row and its primary
-''' number button as the window holds them, and the number lookup's lists that its number drop-down
-''' and number checks send (DirectoryNumberLookup.LIST.Unassigned, .Assigned).
+''' number button as the window holds them, its delete (ConfiguredSetDevice.DELETE), and the number
+''' lookup's lists that its number drop-down and number checks send (DirectoryNumberLookup.LIST.Unassigned, .Assigned).
 ''' </summary>
 Public Class SetDeviceSaveTests
     Implements IClassFixture(Of DaoTestDatabase)
@@ -17,13 +17,13 @@ Public Class SetDeviceSaveTests
     Public Sub New(db As DaoTestDatabase)
         m_db = db
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
-        ' The tables and views the window's INSERT.BEGINs, the set save and the number lists read.
+        ' The tables and views the window's INSERT.BEGINs, the set save, reopen and delete and the number lists read.
         db.CreateTables({"User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings",
                          "Switch", "SetType", "SetMain", "SetButton", "DirectoryLine", "DirectoryLineProperties", "Assignment", "BilledAssignment", "BilledAssignmentSetMainAssoc", "SetButtonFeatures", "SetButtonBFTN",
-                         "IntercomGroupMember", "CallPickUpGroupMember", "AutomaticCallDistributionMember", "UserReservedItems", "NumberPlanMain", "NumberPlanSiteAssociation", "NumberPlanSwitchAssociation", "NumberPlanListing"}.
+                         "IntercomGroupMember", "CallPickUpGroupMember", "AutomaticCallDistributionMember", "OfficeHuntGroupMember", "UserReservedItems", "NumberPlanMain", "NumberPlanSiteAssociation", "NumberPlanSwitchAssociation", "NumberPlanListing"}.
                         Concat({"SwitchSiteAssociation"}).
                         Concat({"SwitchListBySite", "DirectoryNumberBySwitchAndSite", "DirNumAvailableBySwitchAndSite", "SetTemplate", "SetTypeBySwitchGUID", "PortBySiteAndSwitch", "FeatureKeyMapBySwitch", "BuildingEmergencyResponseLocation",
-                                "CallPickUpGroup", "SwitchClassOfService", "ClassOfServiceName", "Switch_Class_Of_Restriction", "Class_Of_Restriction_Name", "Switch_Line_Class_Code", "SwitchSpeedDialGroup", "IntercomGroup", "AutomaticCallDistributionGroup", "SetButtonFeaturesDetailed", "DirectoryNumberAssigned", "ComponentSubscriberView", "ConfiguredSetDevice", "ConfiguredSetButton"}.SelectMany(AddressOf DaoTestDatabase.WithSources)).Distinct.ToArray)
+                                "CallPickUpGroup", "SwitchClassOfService", "ClassOfServiceName", "Switch_Class_Of_Restriction", "Class_Of_Restriction_Name", "Switch_Line_Class_Code", "SwitchSpeedDialGroup", "IntercomGroup", "AutomaticCallDistributionGroup", "SetButtonFeaturesDetailed", "DirectoryNumberAssigned", "ComponentSubscriberView", "ConfiguredSetDevice", "ConfiguredSetButton", "PrimaryNumberOnSet", "CrossConnect", "SetDevice"}.SelectMany(AddressOf DaoTestDatabase.WithSources)).Distinct.ToArray)
     End Sub
 
     <Fact>
@@ -67,6 +67,48 @@ Public Class SetDeviceSaveTests
         Assert.Contains("6202", Numbers("DirectoryNumberLookup.LIST.Assigned"))
         Assert.DoesNotContain("6201", Numbers("DirectoryNumberLookup.LIST.Assigned"))
     End Sub
+
+    <Fact>
+    Public Sub ASetWhoseNumberPlanHasNoBillingSiteIsDeletedWhole()
+        ' The test plan has no Primary Billing Site (PrimaryBillingSiteGUID NULL), as the number plan allows.
+        Dim number As Guid = AddNumber("6301")
+        Dim setId As Guid = Guid.NewGuid, buttonId As Guid = Guid.NewGuid, lineId As Guid = Guid.NewGuid
+        Dim ds As DataSet = Begin("ConfiguredSetDevice.INSERT.BEGIN")
+        ds.EnforceConstraints = False
+        ds.Merge(Begin("ConfiguredSetButton.INSERT.BEGIN"))
+        Dim device As DataTable = ds.Tables("ConfiguredSetDevice"), buttons As DataTable = ds.Tables("ConfiguredSetButton")
+        device.Rows.Add(NewRow(device, "GUID", setId, "SiteGUID", SiteId, "SwitchGUID", SwitchId, "Set_Device_Identifier", "6301-set", "Primary_Number_Button", 1))
+        buttons.Rows.Add(NewRow(buttons, "GUID", buttonId, "SetButtonGUID", buttonId, "SetGUID", setId, "Button_Number", 1, "Button_Type", 0, "Button_Channel", 0, "ConfSetButtonType", 0,
+                                "DirectoryLineGUID", lineId, "DirLinePropsGUID", Guid.NewGuid, "NumberPlanListingGUID", number, "Publishing", 0))
+        Dim save As New ModelState("ConfiguredSetDevice.INSERT")
+        save.HashTable("DataSet") = ds
+        WinServiceController.TransferControl(save, True, False)
+        Assert.Null(save.Exception)
+        ' The window's delete: the set as it reopens (LoadDevice, LoadButtons) with its buttons deleted (ConfiguredSetDevice.Delete).
+        Dim record As DataSet = Selected("ConfiguredSetDevice.SELECT", setId)
+        record.EnforceConstraints = False
+        record.Merge(Selected("ConfiguredSetButton.SELECT", setId))
+        record.Tables("ConfiguredSetButton").Rows(0).Delete()
+        Dim delete As New ModelState("ConfiguredSetDevice.DELETE")
+        delete.HashTable("DataSet") = record
+        delete.HashTable("GUID") = setId
+
+        WinServiceController.TransferControl(delete, True, False)
+
+        Assert.Null(delete.Exception)
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM SetMain WHERE GUID = '" & setId.ToString & "'")))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM DirectoryLine WHERE GUID = '" & lineId.ToString & "'")))
+    End Sub
+
+    Private Function Selected(key As String, setId As Guid) As DataSet
+        Dim ms As New ModelState(key)
+        ms.HashTable("GUID") = setId
+        ms.HashTable("Ambiguous_GUID") = SwitchId
+        ms.HashTable("RecordLocking_DontLockRecord") = True
+        WinServiceController.TransferControl(ms, True, False)
+        Assert.Null(ms.Exception)
+        Return DirectCast(ms.HashTable("DataSet"), DataSet)
+    End Function
 
     Private Function Begin(key As String) As DataSet
         Dim ms As New ModelState(key)

@@ -46,11 +46,12 @@ namespace Unique.Framework.BilledAssignment.Data
         /// <summary>
         /// Ends the billing of the billed assignments of an item known by its number or name and
         /// site (e.g. a deleted cell phone's telephone number), for items without an association
-        /// table.
+        /// table. An item with no site (a number whose plan has no primary billing site) has no
+        /// billed assignments to end.
         /// </summary>
-        public static void SetBillingEndDateForBilling(string itemNumberOrName, Guid siteGuid)
+        public static void SetBillingEndDateForBilling(string itemNumberOrName, Guid? siteGuid)
         {
-            if (string.IsNullOrEmpty(itemNumberOrName))
+            if (string.IsNullOrEmpty(itemNumberOrName) || !siteGuid.HasValue)
                 return;
 
             using (var db = new CairsSqlServerDB())
