@@ -30,4 +30,27 @@ Partial Public Class CAIRSDetailsFormBase
         ownerWindow.ShowSubForm(Me)
     End Sub
 
+    ''' <summary>True once FormClosed was raised ahead of Closed (OnClosed); the OnFormClosed of that same close then raises nothing.</summary>
+    Private m_formClosedRaised As Boolean
+
+    ''' <summary>
+    ''' An MDI child raises FormClosed ahead of Closed: Mono's MDI client disposes a closed child in its Closed
+    ''' event, and the form's FormClosed handlers (which release its members) must run before it is disposed.
+    ''' </summary>
+    Protected Overrides Sub OnClosed(ByVal e As EventArgs)
+        If Me.IsMdiChild AndAlso TypeOf e Is FormClosedEventArgs Then
+            m_formClosedRaised = True
+            MyBase.OnFormClosed(DirectCast(e, FormClosedEventArgs))
+        End If
+        MyBase.OnClosed(e)
+    End Sub
+
+    Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+        If m_formClosedRaised Then
+            m_formClosedRaised = False
+            Exit Sub
+        End If
+        MyBase.OnFormClosed(e)
+    End Sub
+
 End Class
