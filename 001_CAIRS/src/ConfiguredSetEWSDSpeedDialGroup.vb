@@ -18,7 +18,7 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
 
     Public Overrides Function GetDevicePropertiesPaneViewableFields() As System.Collections.Generic.List(Of String)
         Dim _viewableFields As New System.Collections.Generic.List(Of String)
-        _viewableFields.Add(Schema.SetMain.Fields.DevPort.ToString)
+        _viewableFields.Add(Schema.SetMain.Fields.PortGUID.ToString)
         _viewableFields.Add(Schema.DirectoryLine.Fields.DirectoryLineDN.ToString)
         _viewableFields.Add(Schema.SetMain.Fields.SetName.ToString)
         _viewableFields.Add(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
@@ -50,7 +50,7 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
     Public Overrides Sub SetSwitchSpecificFieldNames(ByVal devicePropsGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal buttonPropsGrid As Infragistics.Win.UltraWinGrid.UltraGrid)
         ' With no device grid, no headers are changed.
         If devicePropsGrid IsNot Nothing Then
-            Dim portCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.SetMain.Fields.DevPort.ToString)
+            Dim portCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.SetMain.Fields.PortGUID.ToString)
             portCol.Header.Caption = My.Resources.Messages.SwitchPortName_EWSD
             Dim cosCol As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns.Item(Schema.DirectoryLineProperties.Fields.ClassOfServiceGUID.ToString)
             cosCol.Header.Caption = My.Resources.Messages.SwitchClassOfServiceName_EWSD
