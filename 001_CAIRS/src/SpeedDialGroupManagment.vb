@@ -45,15 +45,11 @@ Public Class SpeedDialGroupManagment
     End Event
 
     ''' <summary>
-    ''' Load is asynchronous, so the empty number button for a new set is added before the group
-    ''' arrives. SpdGrpLoaded reads that button's guid later.
+    ''' The group is the set's primary number button's line: a new set has that button (the set adds
+    ''' it before ButtonsLoaded), and SpdGrpLoaded reads its line later.
     ''' </summary>
     Private Sub confSet_ButtonsLoaded(ByVal s As Object, ByVal e As EventArgs)
         Load()
-
-        If confSet.IsNew Then
-            confSet.AddNumberButton(confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty)
-        End If
     End Sub
 
     Private Sub Members_ColumnChanged(ByVal s As Object, ByVal e As DataColumnChangeEventArgs)
@@ -121,7 +117,7 @@ Public Class SpeedDialGroupManagment
         ' Assumes the group table holds at least one row; only row 0 is used.
         dr = Group.Tables(SpdGrpSchema.TableName).Rows(0)
         dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.SwitchGUID, False)) = confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current)
-        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DirectoryLineGUID, False)) = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, 0, DataRowVersion.Current)
+        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DirectoryLineGUID, False)) = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
         dr = Nothing
 
         ' Members load only after the group, because the member select needs the group guid.
@@ -231,7 +227,7 @@ Public Class SpeedDialGroupManagment
             ms = New Unique.Utilities.ModelState("SpeedDialGroup.INSERT.BEGIN")
         Else
             ms = New Unique.Utilities.ModelState("SpeedDialGroup.SELECT")
-            ms.HashTable.Item("GUID") = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, 0, DataRowVersion.Current)
+            ms.HashTable.Item("GUID") = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
         End If
         ms.SecurityActionKey = "SpeedDialGroupManagement.SELECT"
         WinController.TransferControlAsync(ms, AddressOf SpdGrpLoaded)
