@@ -418,6 +418,8 @@ Partial Public Class FrmConfSetDetailsNew
         buttonProps.Initialize(confSet)
         LoadNumberDropDown(buttonProps.amcDisplay,
                            If(confSet.SelectedAppearance Is Nothing, confSet.PrimaryKey, confSet.SelectedAppearance.ButtonNumber))
+        ' The window's save sends the set's own rows; a speed dial group's rows follow them.
+        If TypeOf confSet Is ISpeedDialGroup Then DirectCast(confSet, ISpeedDialGroup).SPD.Save(confSet.IsNew)
         Return MyBase.SaveDetails_AfterSave()
     End Function
 

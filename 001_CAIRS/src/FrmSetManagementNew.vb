@@ -248,10 +248,11 @@ Partial Public Class FrmSetManagementNew
 
   ''' <summary>
   ''' The details form is an MDI child of this form and gets the same switch, configuration type and
-  ''' delete function.
+  ''' delete function. Its record is the set's (ConfiguredSetDevice.INSERT.BEGIN or SELECT), so it
+  ''' saves with the set's keys whatever group the window was opened for.
   ''' </summary>
   Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails
-    Dim details As New FrmConfSetDetailsNew(m_basicActions, _switchGuid, _switchType, _configurationType, m_deleteFunction, _LoadedFromConfiguredBaseSetView)
+    Dim details As New FrmConfSetDetailsNew(New ActionSetBase(New Unique.CAIRS.Common.Actions.ConfiguredSetDevice), _switchGuid, _switchType, _configurationType, m_deleteFunction, _LoadedFromConfiguredBaseSetView)
     details.MdiParent = Me
     details.FormDisplayOption = FormDisplayOption
     Return details
