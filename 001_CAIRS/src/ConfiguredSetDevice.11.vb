@@ -325,9 +325,9 @@ Partial Public Class ConfiguredSetDevice
     Public Overridable ReadOnly Property HasChanges() As Boolean
         Get
             ' Reading HasChanges has a side effect. Pending edits in the dropdown and
-            ' display-property tables, and in SpecializedSwitchFields when UseWopr is set, are
-            ' accepted, so they never count as changes.
-            If UseWopr AndAlso SpecializedSwitchFields IsNot Nothing Then
+            ' display-property tables, and in SpecializedSwitchFields (the scripts' values, which an
+            ' existing set fills as it loads its buttons), are accepted, so they never count as changes.
+            If SpecializedSwitchFields IsNot Nothing Then
                 SpecializedSwitchFields.AcceptChanges()
             End If
             For Each dt As DataTable In SetRecord.Tables
