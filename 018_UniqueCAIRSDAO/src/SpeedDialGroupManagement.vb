@@ -287,7 +287,7 @@ Public Class SpeedDialGroupManagement
         If p_modelState.HashTable.Contains("GUID") Then
             ' The setting persists on this instance, so later lists from it also filter by switch.
             ' With a GUID present, the list holds the groups on one switch.
-            m_settings.ParentGuidFieldName = Schema.View.SpeedDialGroupManagement.Fields.SWITCH_GUID.ToString
+            m_settings.ParentGuidFieldName = Schema.View.SpeedDialGroupManagement.Fields.SwitchGUID.ToString
         End If
         MyBase.DoList(p_modelState)
     End Sub

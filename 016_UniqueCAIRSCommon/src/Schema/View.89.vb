@@ -127,7 +127,6 @@ Partial Public Class View
             SwitchGUID
             SwitchType
             SPEEDDIALGROUPNAME
-            SWITCH_GUID
         End Enum
     End Class
 End Class
