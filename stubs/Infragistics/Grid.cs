@@ -202,8 +202,11 @@ namespace Infragistics.Win.UltraWinGrid
                 foreach (UltraGridColumn column in displayLayout.Bands.EnsureBand0().Columns) column.Detach();
                 grid.Columns.Clear();
                 grid.AutoGenerateColumns = true;
-                grid.DataMember = this.dataMember;
+                // Mono's DataGridView shows no rows when its DataMember is set before its DataSource (a DataSet's table):
+                // the source goes first, then the member.
+                grid.DataMember = string.Empty;
                 grid.DataSource = dataSource;
+                grid.DataMember = this.dataMember;
             }
             finally { binding = false; }
             OnBound(true);
