@@ -3,8 +3,8 @@ Imports WindowsServiceController
 
 ''' <summary>
 ''' Lists whose handlers sorted or summed by columns their views lack (the database answered "Invalid
-''' column name"): the bill certification periods, the billed equipment and service summary and the
-''' multiline hunt groups.
+''' column name"): the bill certification periods, the billed equipment and service summary, the
+''' multiline hunt groups and a switch's speed dial groups.
 ''' </summary>
 Public Class ListViewColumnTests
     Implements IClassFixture(Of DaoTestDatabase), IDisposable
@@ -21,7 +21,7 @@ Public Class ListViewColumnTests
                         "Assignment", "CrossConnect", "CrossJack", "BillingAccount", "OrgData", "BilledAssignment", "BilledAssignmentAccounts", "Building", "BuildingEmergencyResponseLocation", "SetTypeBySwitchType", "ClassOfServiceName",
                         "SubscriberMain", "TCOMain", "DirectoryLine", "DirectoryLineProperties", "SetButton", "NetworkDevicePort", "NumberPlanListing", "OrgTCOAssoc", "PortDetail", "CrossNetworkDevicePort", "SetMain", "SetType",
                         "SpeedDialGroup", "Switch", "Switch_Class_Of_Restriction", "Class_Of_Restriction_Name", "SwitchClassOfService", "SwitchHuntGroup", "SwitchHuntGroupMember",
-                        "Connectivity", "PrimaryBtnNumberOnConfSet", "PrimaryNumberOnSet", "SubscribersTCOResolved", "SetManagement", "SetManagementList", "MultilineHuntGroupManagment")
+                        "Connectivity", "PrimaryBtnNumberOnConfSet", "PrimaryNumberOnSet", "SubscribersTCOResolved", "SetManagement", "SetManagementList", "MultilineHuntGroupManagment", "SpeedDialGroupManagement")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -72,5 +72,13 @@ Public Class ListViewColumnTests
         Dim groups As DataTable = List("MultilineHuntGroupManagment.LIST")
 
         Assert.Equal("MultilineHuntGroupManagment", groups.TableName)
+    End Sub
+
+    <Fact>
+    Public Sub ASwitchsSpeedDialGroupsList()
+        ' Frm_SwitchMain's speed dial groups list asks for the groups of its switch.
+        Dim groups As DataTable = List("SpeedDialGroupManagement.LIST", "GUID", Guid.NewGuid)
+
+        Assert.Equal("SpeedDialGroupManagement", groups.TableName)
     End Sub
 End Class

@@ -1,0 +1,62 @@
+Imports System.Reflection
+Imports Unique.CAIRS.Common.Schema
+
+''' <summary>
+''' A speed dial group made in the set window (FrmSetManagementNew opened for the group, as the
+''' switch's Add Group opens it): its device pane, the keys its details form saves the set with,
+''' and a reopened set that nobody changed.
+''' </summary>
+Public Class SpeedDialGroupWindowTests
+
+    Private Shared Function Message(name As String) As String
+        Dim messages As Type = GetType(CAIRS.ConfiguredSetEWSD).Assembly.GetType("CAIRS.My.Resources.Messages")
+        Return CStr(messages.GetProperty(name, BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing))
+    End Function
+
+    ''' <summary>confSet_DeviceLoaded's first step hands the device grid to the set, before the group's handlers and LoadButtons.</summary>
+    <Fact>
+    Public Sub TheGroupsDevicePaneTakesItsPortAndClassOfServiceCaptions()
+        Dim ds As New DataSet
+        Dim t As DataTable = ds.Tables.Add("ConfiguredSetDevice")
+        For Each name In {"GUID", "PortGUID", "ClassOfServiceGUID", "COSNameGUID", "ClassOfRestrictionGUID", "CORNameGUID"}
+            t.Columns.Add(name, GetType(Guid))
+        Next
+        t.Rows.Add(Guid.NewGuid)
+        Using amc As New CAIRS.AddModifyDisplayControl
+            amc.Initialize(ds, 0, False)
+            Dim confSet As New CAIRS.ConfiguredSetEWSDSpeedDialGroup()
+            confSet.SetSwitchSpecificFieldNames(amc.TheGrid, Nothing)
+
+            Dim band = amc.TheGrid.DisplayLayout.Bands(0)
+            Assert.Equal(Message("SwitchPortName_EWSD"), band.Columns("PortGUID").Header.Caption)
+            Assert.Equal(Message("SwitchClassOfServiceName_EWSD"), band.Columns("ClassOfServiceGUID").Header.Caption)
+        End Using
+    End Sub
+
+    ''' <summary>The window is opened with the group's actions; its details hold the set's record and save it with the set's keys.</summary>
+    <Fact>
+    Public Sub TheDetailsOfAGroupsWindowSaveTheSetWithTheSetsKeys()
+        Dim ctor = GetType(CAIRS.FrmSetManagementNew).GetConstructors(BindingFlags.Instance Or BindingFlags.NonPublic).Single(Function(c) c.GetParameters().Length = 6)
+        Using frm = DirectCast(ctor.Invoke({Nothing, New Unique.CAIRS.Common.ActionSetBase(New Unique.CAIRS.Common.Actions.SpeedDialGroupManagement), Guid.NewGuid, Unique.DTO.Table.Switch.SwitchType.EWSD, SetManagementDerived.ConfigurationType.SpeedDialGroup, False}), CAIRS.FrmSetManagementNew)
+            Using details = DirectCast(GetType(CAIRS.FrmSetManagementNew).GetMethod("CreateDetailsForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing), CAIRS.FrmGenericEditDetails)
+                Dim saveKey As MethodInfo = GetType(CAIRS.FrmGenericEditDetails).GetMethod("SaveDetails_ReturnSaveActionKey", BindingFlags.Instance Or BindingFlags.NonPublic)
+
+                Assert.Equal("ConfiguredSetDevice.INSERT", saveKey.Invoke(details, {"ConfiguredSetDevice.INSERT.BEGIN"}))
+                Assert.Equal("ConfiguredSetDevice.UPDATE", saveKey.Invoke(details, {"ConfiguredSetDevice.SELECT"}))
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>An existing set fills its specialized switch fields as its buttons load (LoadButtonsCompleted); that is no change of the set.</summary>
+    <Fact>
+    Public Sub AReopenedSetThatNobodyChangedHasNoChanges()
+        Dim confSet As New CAIRS.ConfiguredSetEWSDSpeedDialGroup()
+        GetType(CAIRS.ConfiguredSetDevice).GetProperty("SetRecord").SetValue(confSet, New DataSet)
+        GetType(CAIRS.ConfiguredSetDevice).GetMethod("CreateSpecializedSwitchFieldTable", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(confSet, Nothing)
+        confSet.SetSpecialSwitchField(SpecializedSwitchFields.Fields.Button, String.Empty)
+        confSet.SetSpecialSwitchField(SpecializedSwitchFields.Fields.CurrentPort, String.Empty)
+
+        Assert.False(confSet.HasChanges)
+    End Sub
+
+End Class
