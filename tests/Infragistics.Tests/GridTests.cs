@@ -33,6 +33,26 @@ namespace Infragistics.Tests
         }
 
         [Fact]
+        public void MemberOfADataSetSetBeforeTheSource_ShowsThatTablesRows()
+        {
+            // As the set window's speed dial member pane binds, shown (SpeedDialMemberDisplay.LoadGrid): the member first, then the DataSet.
+            using (Form form = new Form())
+            {
+                DataSet data = new DataSet();
+                data.Tables.Add(new DataTable("Other"));
+                data.Tables.Add(People());
+                UltraGrid grid = new UltraGrid { Dock = DockStyle.Fill };
+                form.Controls.Add(grid);
+                form.Show();
+                grid.DataMember = "People";
+                grid.DataSource = data;
+                Application.DoEvents();
+
+                Assert.Equal(new object[] { "Carol", "alice", "Bob" }, grid.Rows.Cast<UltraGridRow>().Select(r => r.Cells["Name"].Value).ToArray());
+            }
+        }
+
+        [Fact]
         public void BoundToDataTable_ShowsItsRowsAndRaisesLayoutAndRowEvents()
         {
             using (Form form = new Form())
