@@ -414,6 +414,8 @@ Partial Public Class FrmConfSetDetailsNew
     ''' appearance, or the primary key when none is selected.
     ''' </summary>
     Protected Overrides Function SaveDetails_AfterSave() As Boolean
+        ' The window's save sends the set's own rows; a hunt group's pilot and member rows follow them.
+        If TypeOf confSet Is IMultilineHunt Then DirectCast(confSet, IMultilineHunt).MLHG.Save()
         confSetInitDeviceAmc()
         buttonProps.Initialize(confSet)
         LoadNumberDropDown(buttonProps.amcDisplay,

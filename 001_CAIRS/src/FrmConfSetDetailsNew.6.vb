@@ -69,6 +69,8 @@ Partial Public Class FrmConfSetDetailsNew
         ' Handlers come off the old set first so none of its events reach the form while it is
         ' being replaced.
         RemoveConfiguredSetHandles()
+        ' The new set takes the window's configuration (ConvertToConfigurdSet copies the set's own).
+        confSet.ConfigurationType = ConfigType
         Dim buildSet As ConfiguredSetDevice = Nothing
         Select Case _switchType
             Case Unique.DTO.Table.Switch.SwitchType.SL100

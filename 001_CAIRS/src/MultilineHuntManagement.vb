@@ -269,8 +269,9 @@ Public Class MultilineHuntManagement
                 End If
             End If
             Dim shgmr As DataRow = Me.MemberData.Tables(shgm.TableName).Rows(0)
-            If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
-                shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.SetButtonGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
+            ' The member's button is the set's button as the set saves it (its GUID; a new set's SetButtonGUID column is another key).
+            If Not Unique.Utilities.GuidHelper.ObjectToGuid(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False))) = Unique.Utilities.GuidHelper.ObjectToGuid(Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.GUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then
+                shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.SetButtonGUID, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.GUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
             End If
             ' The member is the set's primary directory line (the hunt group data object and the views read it so).
             If IsGuidValueEmpty(shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.Member, False))) Then shgmr(shgm.Fn(SwitchHuntGroupMember.Fields.Member, False)) = Me.confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, Me.confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
