@@ -127,6 +127,12 @@ namespace Infragistics.Win.UltraWinGrid
                 {
                     return "".Equals(formattedValue) && ValueType != typeof(string) ? cellStyle.DataSourceNullValue : base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
                 }
+
+                // A commit of unchanged text writes nothing: the row's ColumnChanged handlers see only the user's edits.
+                protected override bool SetValue(int rowIndex, object value)
+                {
+                    return DataGridView?.Parent is UltraGrid owner && owner.unchangedCommit == this ? false : base.SetValue(rowIndex, value);
+                }
             }
         }
 
@@ -605,7 +611,8 @@ namespace Infragistics.Win.UltraWinGrid
         // Mono's grid commits the cell in edit mode whenever it leaves edit mode (the window taking focus, a rebinding), typed
         // in or not, writing to the row the value it reads back from the text shown (which a format may have cut short, e.g. a
         // time without its seconds). The control updates a cell only when the user changed it: such a commit of unchanged text
-        // raises no update and is undone (the row's value and state are put back) when the edit ends.
+        // raises no update and writes nothing to the row (TextCell.SetValue); a check box's is undone (the row's value and state
+        // are put back) when the edit ends.
         private DataGridViewCell editCell;
         private object editText;
         private DataGridViewCell unchangedCommit;

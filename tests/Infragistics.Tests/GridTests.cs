@@ -53,6 +53,29 @@ namespace Infragistics.Tests
         }
 
         [Fact]
+        public void CellLeavingEditModeUnchanged_WritesNothingToTheRow()
+        {
+            // As the speed dial group's member pane on Save: its first cell in edit mode, untouched, when the edit ends.
+            using (Form form = new Form())
+            {
+                DataTable table = People();
+                table.AcceptChanges();
+                UltraGrid grid = BoundGrid(table, form);
+                form.Show();
+                List<string> written = new List<string>();
+                table.ColumnChanged += (s, e) => written.Add(e.Column.ColumnName);
+                grid.ActiveCell = grid.Rows[0].Cells["Name"];
+                grid.PerformAction(UltraGridAction.EnterEditMode);
+                Assert.True(grid.ActiveCell.IsInEditMode);
+
+                grid.PerformAction(UltraGridAction.ExitEditMode);
+
+                Assert.Empty(written);
+                Assert.Equal(DataRowState.Unchanged, table.Rows[0].RowState);
+            }
+        }
+
+        [Fact]
         public void BoundToDataTable_ShowsItsRowsAndRaisesLayoutAndRowEvents()
         {
             using (Form form = new Form())
