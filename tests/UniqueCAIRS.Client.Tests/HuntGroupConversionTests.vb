@@ -115,7 +115,7 @@ Public Class HuntGroupConversionTests
     ''' <summary>Creates a table or view as 016 describes it; a view's missing sources first.</summary>
     Private Shared Sub Create(cs As String, tables As DataSet, name As String)
         If tables.Tables.Contains(name) Then
-            Execute(cs, "CREATE TABLE [" & tables.Tables(name).TableName & "] (" & String.Join(", ", tables.Tables(name).Columns.Cast(Of DataColumn).Select(Function(c) "[" & c.ColumnName & "] " & SqlType(c.DataType))) & ")")
+            Execute(cs, "CREATE TABLE [" & tables.Tables(name).TableName & "] (" & String.Join(", ", tables.Tables(name).Columns.Cast(Of DataColumn).Select(Function(c) "[" & c.ColumnName & "] " & RecordLockReleaseTests.SqlType(c.DataType))) & ")")
             Return
         End If
         Dim view = DirectCast(Unique.CAIRS.Common.Schema.Utility.TableCreationManagement.GetDataDefinitionObjectByName(name), Unique.CAIRS.Common.Schema.IClsDatabaseView)
@@ -128,18 +128,5 @@ Public Class HuntGroupConversionTests
             End Try
         Loop
     End Sub
-
-    Private Shared Function SqlType(t As Type) As String
-        If t Is GetType(Guid) Then Return "uniqueidentifier"
-        If t Is GetType(String) Then Return "nvarchar(max)"
-        If t Is GetType(Boolean) Then Return "bit"
-        If t Is GetType(Date) Then Return "datetime"
-        If t Is GetType(Byte()) Then Return "varbinary(max)"
-        If t Is GetType(Byte) Then Return "tinyint"
-        If t Is GetType(Short) Then Return "smallint"
-        If t Is GetType(Integer) Then Return "int"
-        If t Is GetType(Long) Then Return "bigint"
-        Return "decimal(19,4)"
-    End Function
 
 End Class

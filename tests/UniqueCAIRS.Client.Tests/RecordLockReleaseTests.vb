@@ -91,12 +91,17 @@ Public Class RecordLockReleaseTests
         Assert.Equal(0, locks)
     End Sub
 
-    Private Shared Function SqlType(t As Type) As String
+    ''' <summary>The column type of a table as 016 describes it (HuntGroupConversionTests makes its tables with it too).</summary>
+    Friend Shared Function SqlType(t As Type) As String
         If t Is GetType(Guid) Then Return "uniqueidentifier"
         If t Is GetType(String) Then Return "nvarchar(max)"
         If t Is GetType(Boolean) Then Return "bit"
         If t Is GetType(Date) Then Return "datetime"
         If t Is GetType(Byte()) Then Return "varbinary(max)"
+        If t Is GetType(Byte) Then Return "tinyint"
+        If t Is GetType(Short) Then Return "smallint"
+        If t Is GetType(Integer) Then Return "int"
+        If t Is GetType(Long) Then Return "bigint"
         Return "decimal(19,4)"
     End Function
 
