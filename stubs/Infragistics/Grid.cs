@@ -84,6 +84,7 @@ namespace Infragistics.Win.UltraWinGrid
             };
             grid.CellMouseEnter += (s, e) => { if (MouseEnterElement != null) { UIElement element = ElementAt(e.RowIndex, e.ColumnIndex); if (element != null) MouseEnterElement(this, new UIElementEventArgs(element)); } };
             grid.CellMouseLeave += (s, e) => { if (MouseLeaveElement != null) { UIElement element = ElementAt(e.RowIndex, e.ColumnIndex); if (element != null) MouseLeaveElement(this, new UIElementEventArgs(element)); } };
+            grid.RowValidating += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < grid.Rows.Count && !RaiseBeforeRowUpdate(grid.Rows[e.RowIndex])) e.Cancel = true; };
             grid.RowValidated += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < grid.Rows.Count) AfterRowUpdate?.Invoke(this, new RowEventArgs(WrapRow(grid.Rows[e.RowIndex]))); };
             grid.UserAddedRow += (s, e) => AfterRowInsert?.Invoke(this, new RowEventArgs(WrapRow(e.Row)));
             grid.ColumnHeaderMouseClick += Grid_ColumnHeaderMouseClick;
@@ -161,6 +162,8 @@ namespace Infragistics.Win.UltraWinGrid
         public event AfterSelectChangeEventHandler AfterSelectChange;
         public event BeforeRowsDeletedEventHandler BeforeRowsDeleted;
         public event EventHandler AfterRowsDeleted;
+        /// <summary>Raised before a row's changed values are written to its data source; the handler may cancel (the edit stays pending).</summary>
+        public event CancelableRowEventHandler BeforeRowUpdate;
         public event RowEventHandler AfterRowUpdate;
         public event RowEventHandler AfterRowInsert;
         public event BandEventHandler AfterSortChange;
@@ -545,8 +548,17 @@ namespace Infragistics.Win.UltraWinGrid
             // Mono's grid opens an edit of the row as soon as a cell enters edit mode; the control writes no row whose values
             // were not changed, so such an edit is dropped rather than marking the row changed.
             if (cm.Position >= 0 && cm.Position < cm.Count && cm.Current is System.Data.DataRowView view && view.IsEdit && !EditChangesRow(view.Row)) cm.CancelCurrentEdit();
+            else if (grid.CurrentRow != null && !RaiseBeforeRowUpdate(grid.CurrentRow)) return false;
             else cm.EndCurrentEdit();
             return true;
+        }
+
+        private bool RaiseBeforeRowUpdate(DataGridViewRow row)
+        {
+            if (BeforeRowUpdate == null || binding || !(row.DataBoundItem is System.Data.DataRowView view) || !view.IsEdit || !EditChangesRow(view.Row)) return true;
+            CancelableRowEventArgs args = new CancelableRowEventArgs(WrapRow(row));
+            BeforeRowUpdate(this, args);
+            return !args.Cancel;
         }
 
         private static bool EditChangesRow(System.Data.DataRow row)
