@@ -461,6 +461,8 @@ Partial Public Class AddModifyDisplayControl
             If Not row.Table.Columns.Contains(fieldName) Then Throw New ArgumentException("The record has no field " & fieldName & ".", NameOf(fieldName))
             Dim col As DataColumn = row.Table.Columns(fieldName)
             If col.ReadOnly AndAlso Not allowEditDefaultValue Then Throw New InvalidOperationException("The field " & fieldName & " cannot be changed.")
+            ' Writing the value the field holds changes nothing and raises no cell event (the vendor invoice's cell handlers write back the values they read).
+            If Equals(row(fieldName), If(value, DBNull.Value)) Then Exit Property
             Dim wasReadOnly As Boolean = col.ReadOnly
             col.ReadOnly = False
             m_loading = suppressEvents
