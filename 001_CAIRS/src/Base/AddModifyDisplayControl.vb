@@ -662,6 +662,22 @@ Partial Public Class AddModifyDisplayControl
         RaiseEvent GridBeforeCellListDropDown(Me, e)
     End Sub
 
+    Private Sub m_grid_BeforeCellActivate(ByVal sender As Object, ByVal e As CancelableCellEventArgs) Handles m_grid.BeforeCellActivate
+        RaiseEvent GridBeforeCellActivate(Me, e)
+    End Sub
+
+    Private Sub m_grid_BeforeRowUpdate(ByVal sender As Object, ByVal e As CancelableRowEventArgs) Handles m_grid.BeforeRowUpdate
+        If Not m_loading Then RaiseEvent GridBeforeRowUpdate(e)
+    End Sub
+
+    Private Sub m_grid_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles m_grid.Enter
+        RaiseEvent FocusChanged(Me, New Unique.Framework.MetaAssoc.Client.FocusChangedEventArgs(Me, True))
+    End Sub
+
+    Private Sub m_grid_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles m_grid.Leave
+        RaiseEvent FocusChanged(Me, New Unique.Framework.MetaAssoc.Client.FocusChangedEventArgs(Me, False))
+    End Sub
+
     Private Sub m_grid_CellChange(ByVal sender As Object, ByVal e As CellEventArgs) Handles m_grid.CellChange
         If Not m_loading Then RaiseEvent GridCellChange(Me, e)
     End Sub
