@@ -191,9 +191,9 @@ Partial Public Class FrmBasicOrganizationMenu
 
 		Dim childBand As ZenleMexBand = treeControllerBand.AddChildBand(New UniqueActionSet("Organization.LIST.AllSubsBelowParent", Nothing, Nothing, Nothing, Nothing, Nothing), False)
 
-		' Child rows are fetched by the parent row's Org_ID, so each level lists only the direct
+		' Child rows are fetched by the parent row's GUID, so each level lists only the direct
 		' subs of that row.
-		childBand.ParentRowSearchColumns.Add(Unique.Utilities.UniqueModelStateItem.CreateForParentColumn(dlt.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.Org_ID, False)))
+		childBand.ParentRowSearchColumns.Add(Unique.Utilities.UniqueModelStateItem.CreateForParentColumn(dlt.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OrgData.Fields.GUID, False)))
 
 		Dim ultraChildBand As Infragistics.Win.UltraWinDataSource.UltraDataBand = childBand.ParentBand.RelatedUltraDataBand.ChildBands.Add(childBand.Key)
 
