@@ -124,7 +124,10 @@ Namespace ControlUtilities.GridTreeController
                     bandProgress.CurrentRecord += 1
                     progress.UpdateProgressText()
                 End If
-                If childRowsToo AndAlso IsRowInitialized(row) AndAlso GetRowManager(row).RelatedBand.HasChildBand Then
+                ' A row whose load failed has no children to fetch (its child rows were cleared).
+                Dim withChildRows As Boolean = childRowsToo AndAlso IsRowInitialized(row) AndAlso GetRowManager(row).LoadDataException Is Nothing
+                If withChildRows Then RaiseEvent BeforeAccessChildBands(Me, New BeforeAccessChildBandsEventArgs(GetRowManager(row).RelatedBand))
+                If withChildRows AndAlso GetRowManager(row).RelatedBand.HasChildBand Then
                     For Each childBand As ZenleMexBand In GetRowManager(row).RelatedBand.ChildBandList
                         FetchAllDataFromServer_Rows(row.GetChildRows(childBand.RelatedUltraDataBand), True, Nothing, Nothing)
                     Next
