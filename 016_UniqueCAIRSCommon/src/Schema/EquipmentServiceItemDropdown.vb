@@ -84,6 +84,7 @@ Namespace Schema
         ' BilledAssignmentGUID is taken from the assigned-item table and depends on the join to
         ' it.
         dbfields.Add(New DBField(q.AssignedItem.TableName, q.AssignedItem.Fn(EquipmentServiceAssignedItem.Fields.BilledAssignmentGUID), Fields.BilledAssignmentGUID.ToString, GetType(Guid)))
+        dbfields.Add(New DBField(q.Item.TableName, q.Item.Fn(EquipmentServiceItem.Fields.Total_Quantity_Available), Fields.TotalQuantityAvailable.ToString, GetType(Decimal)))
         Return dbfields
       End Function
       ''' <summary>
