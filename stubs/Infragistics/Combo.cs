@@ -85,7 +85,9 @@ namespace Infragistics.Win.UltraWinGrid
             set
             {
                 selectedRow = value;
-                text.Text = value == null || string.IsNullOrEmpty(DisplayMember) || !value.Cells.Exists(DisplayMember) ? (value == null ? string.Empty : text.Text) : Convert.ToString(value.Cells[DisplayMember].Value);
+                // With no DisplayMember the first column is shown (a list of strings: the string).
+                string shown = !string.IsNullOrEmpty(DisplayMember) ? DisplayMember : value?.Band.Columns.Count > 0 ? value.Band.Columns[0].Key : null;
+                text.Text = value == null || shown == null || !value.Cells.Exists(shown) ? (value == null ? string.Empty : text.Text) : Convert.ToString(value.Cells[shown].Value);
                 RowSelected?.Invoke(this, new RowSelectedEventArgs(value));
             }
         }

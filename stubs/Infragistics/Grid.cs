@@ -211,11 +211,29 @@ namespace Infragistics.Win.UltraWinGrid
                 // Mono's DataGridView shows no rows when its DataMember is set before its DataSource (a DataSet's table):
                 // the source goes first, then the member.
                 grid.DataMember = string.Empty;
-                grid.DataSource = dataSource;
+                grid.DataSource = ValueItem.ListOf(dataSource);
                 grid.DataMember = this.dataMember;
             }
             finally { binding = false; }
             OnBound(true);
+        }
+
+        /// <summary>
+        /// A list of strings or other simple values is shown as Infragistics shows it: one column, Value, holding each
+        /// item (the DataGridView would show the items' properties, a string's Length).
+        /// </summary>
+        internal sealed class ValueItem
+        {
+            private ValueItem(object value) { Value = value; }
+            public object Value { get; }
+
+            internal static object ListOf(object dataSource)
+            {
+                if (!(dataSource is IList list) || dataSource is IBindingList) return dataSource;
+                Type itemType = ListBindingHelper.GetListItemType(dataSource);
+                if (itemType != typeof(string) && !itemType.IsPrimitive) return dataSource;
+                return list.Cast<object>().Select(v => new ValueItem(v)).ToList();
+            }
         }
 
         public void SetDataBinding(object dataSource, string dataMember, bool hideNewColumns)
@@ -913,7 +931,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridBand Band { get { return grid.DisplayLayout.Bands.EnsureBand0(); } }
         public RowsCollection ParentCollection { get { return grid.Rows; } }
         public CellsCollection Cells { get { return cells ?? (cells = new CellsCollection(this)); } }
-        public object ListObject { get { return GridRow.DataBoundItem; } }
+        public object ListObject { get { return GridRow.DataBoundItem is UltraGrid.ValueItem item ? item.Value : GridRow.DataBoundItem; } }
         public int Index { get { return grid.DataRows.TakeWhile(r => r != GridRow).Count(); } }
         public int ListIndex { get { return GridRow.DataBoundItem == null ? -1 : GridRow.Index; } }
         public int VisibleIndex { get { return GridRow.Visible ? grid.DataRows.Where(r => r.Visible).TakeWhile(r => r != GridRow).Count() : -1; } }
