@@ -410,18 +410,41 @@ Partial Public Class FrmConfSetDetailsNew
     End Sub
 
     ''' <summary>
+    ''' The set saves itself: its own check, then its Save (each set type's, which sends its hunt
+    ''' group or speed dial group after the set's rows and ends the set's new state), then the
+    ''' connectivity, account and equipment panes, then SaveDetails_AfterSave.
+    ''' </summary>
+    Public Overrides Function SaveDetails(Optional ByVal manageErrorsInternally As Boolean = True, Optional ByVal validateData As Boolean = True) As Boolean
+        Try
+            If SaveDetails_NeedToSave() Then
+                Dim errors As ConfiguredSetDevice.HasErrorInfo = confSet.HasErrors
+                If errors IsNot Nothing AndAlso errors.HasErrors Then
+                    DisplayMessage.ShowMessage(errors.CreateErrorText(), MsgBoxStyle.Exclamation, "Cannot save")
+                    Return False
+                End If
+                confSet.Save()
+                ' Only a window whose connectivity pane was loaded (not a plain set's) saves it.
+                If FacilitiesConnectivityControl1 IsNot Nothing AndAlso Not SaveConnectivity() Then Return False
+                If Not SaveAccountManagement() Then Return False
+                If Not SaveEquipmentServices() Then Return False
+            End If
+            Return SaveDetails_AfterSave()
+        Catch ex As Exception
+            If Not manageErrorsInternally Then Throw
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' After a save, both displays are rebuilt. The number drop-down follows the selected
     ''' appearance, or the primary key when none is selected.
     ''' </summary>
     Protected Overrides Function SaveDetails_AfterSave() As Boolean
-        ' The window's save sends the set's own rows; a hunt group's pilot and member rows follow them.
-        If TypeOf confSet Is IMultilineHunt Then DirectCast(confSet, IMultilineHunt).MLHG.Save()
         confSetInitDeviceAmc()
         buttonProps.Initialize(confSet)
         LoadNumberDropDown(buttonProps.amcDisplay,
                            If(confSet.SelectedAppearance Is Nothing, confSet.PrimaryKey, confSet.SelectedAppearance.ButtonNumber))
-        ' The window's save sends the set's own rows; a speed dial group's rows follow them.
-        If TypeOf confSet Is ISpeedDialGroup Then DirectCast(confSet, ISpeedDialGroup).SPD.Save(confSet.IsNew)
         Return MyBase.SaveDetails_AfterSave()
     End Function
 
