@@ -399,6 +399,11 @@ Partial Public Class ConfiguredSetDevice
         End If
 
         _setRecord = DeviceModelState.GetValueFromHash(Of DataSet)("DataSet")
+        ' A new number button's line properties were saved under its DirLinePropsGUID, which the saved set's view reads back as
+        ' its DirectoryLinePropertiesGUID (a later save updates that row, a delete counts it).
+        For Each btnRow As DataRow In _setRecord.Tables(ConfSetButtonSchema.ViewName).Select()
+            If GuidHelper.IsGuidValueEmpty(btnRow(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID))) Then btnRow(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirectoryLinePropertiesGUID)) = btnRow(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.DirLinePropsGUID))
+        Next
         ' Accepting changes makes HasChanges False right after a save.
         _setRecord.AcceptChanges()
         DeviceTbl = SetRecord.Tables(ConfSetDeviceSchema.ViewName)
