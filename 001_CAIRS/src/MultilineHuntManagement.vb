@@ -450,7 +450,8 @@ Public Class MultilineHuntManagement
             ' required.
             If col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.Pilot_Member.ToString OrElse _
                   col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroup.Fields.SwitchGUID.ToString OrElse _
-                  col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SetButtonGUID.ToString Then Continue For
+                  col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.SetButtonGUID.ToString OrElse _
+                  col.ColumnName = Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.Member.ToString Then Continue For
             Dim haveError As Boolean = False
             If Unique.CAIRS.Common.Display.Properties.ColumnRequired(col) Then
 
