@@ -165,6 +165,18 @@ Public NotInheritable Class ConfiguredSetEWSDSpeedDialGroup
     End Sub
 
     ''' <summary>
+    ''' Edits of the group and its members are the set's changes too (its Save sends them), as a hunt
+    ''' set counts its hunt group's.
+    ''' </summary>
+    Public Overrides ReadOnly Property HasChanges() As Boolean
+        Get
+            If MyBase.HasChanges Then Return True
+            If SPD Is Nothing OrElse SPD.Group Is Nothing OrElse SPD.Members Is Nothing Then Return False
+            Return SPD.Group.Tables(SPD.SpdGrpSchema.TableName).GetChanges() IsNot Nothing OrElse SPD.Members.Tables(SPD.SpdMemSchema.TableName).GetChanges() IsNot Nothing
+        End Get
+    End Property
+
+    ''' <summary>
     ''' A saved set is removed in two passes: when UseWopr is on and scripts are not ignored,
     ''' the base delete first runs with IgnoreRecord, and a failure there stops everything
     ''' before any data is touched. A new set has nothing stored, so it returns True.
