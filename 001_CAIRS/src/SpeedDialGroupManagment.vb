@@ -114,10 +114,11 @@ Public Class SpeedDialGroupManagment
         ' Handlers run before the switch and the set's line are written into the row below.
         RaiseEvent GroupLoaded(s, EventArgs.Empty)
 
-        ' Assumes the group table holds at least one row; only row 0 is used.
+        ' Assumes the group table holds at least one row; only row 0 is used. The keys are written only when they differ, so a
+        ' reopened group that holds them is not marked modified.
         dr = Group.Tables(SpdGrpSchema.TableName).Rows(0)
-        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.SwitchGUID, False)) = confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current)
-        dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DirectoryLineGUID, False)) = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
+        If Unique.Utilities.GuidHelper.ObjectToGuid(dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.SwitchGUID, False))) <> Unique.Utilities.GuidHelper.ObjectToGuid(confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current)) Then dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.SwitchGUID, False)) = confSet.GetDeviceValue(View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current)
+        If Unique.Utilities.GuidHelper.ObjectToGuid(dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DirectoryLineGUID, False))) <> Unique.Utilities.GuidHelper.ObjectToGuid(confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)) Then dr.Item(SpdGrpSchema.Fn(SpeedDialGroup.Fields.DirectoryLineGUID, False)) = confSet.GetButtonValue(View.ConfiguredSetButton.Fields.DirectoryLineGUID, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Standard, 0, DataRowVersion.Current)
         dr = Nothing
 
         ' Members load only after the group, because the member select needs the group guid.
