@@ -419,7 +419,7 @@ Partial Public Class FrmConfSetDetailsNew
             If SaveDetails_NeedToSave() Then
                 Dim errors As ConfiguredSetDevice.HasErrorInfo = confSet.HasErrors
                 If errors IsNot Nothing AndAlso errors.HasErrors Then
-                    DisplayMessage.ShowMessage(errors.CreateErrorText(), MsgBoxStyle.Exclamation, "Cannot save")
+                    DisplayMessage.ShowMessage(Me, errors.CreateErrorText(), My.Resources.Messages.ErrorMessageTitle, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Exclamation)
                     Return False
                 End If
                 confSet.Save()
