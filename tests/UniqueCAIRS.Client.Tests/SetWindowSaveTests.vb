@@ -67,4 +67,25 @@ Public Class SetWindowSaveTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A new set converted to a hunt group member (Convert.MultilineHuntGroupMember) with its hunt group chosen passes the
+    ''' set's check: its member row's Member, the set's own line, is filled from the set as the group saves (MLHG.Save).
+    ''' </summary>
+    <Fact>
+    Public Sub ANewHuntMemberWithItsGroupChosenPassesTheSetsCheck()
+        Dim confSet As New CAIRS.ConfiguredSetEWSDMultiLineHunt(Guid.Empty, ConfigurationType.MultiLineHuntMember)
+        GiveRecord(confSet)
+        Dim member As New DataSet
+        Dim rows As DataTable = member.Tables.Add("SwitchHuntGroupMember")
+        rows.Columns.Add("GUID", GetType(Guid))
+        rows.Columns.Add("DirectoryHuntGroupGUID", GetType(Guid)).SetColumnRequired(True)
+        rows.Columns.Add("Member", GetType(Guid)).SetColumnRequired(True)
+        rows.Rows.Add(Guid.NewGuid, Guid.NewGuid, DBNull.Value)
+        confSet.MLHG.MemberData = member
+
+        Dim errors As CAIRS.ConfiguredSetDevice.HasErrorInfo = confSet.HasErrors
+
+        Assert.False(errors.HasErrors, errors.CreateErrorText())
+    End Sub
+
 End Class
