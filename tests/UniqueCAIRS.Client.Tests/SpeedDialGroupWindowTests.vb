@@ -59,4 +59,30 @@ Public Class SpeedDialGroupWindowTests
         Assert.False(confSet.HasChanges)
     End Sub
 
+    ''' <summary>
+    ''' A saved group whose member is deleted in the same window (SPD.DeleteMember deletes its row): the set has changes,
+    ''' so the window's save sends the set's Save, which sends the group's.
+    ''' </summary>
+    <Fact>
+    Public Sub AMemberDeletedFromASavedGroupIsAChangeOfTheSet()
+        Dim confSet As New CAIRS.ConfiguredSetEWSDSpeedDialGroup(Guid.NewGuid)
+        GetType(CAIRS.ConfiguredSetDevice).GetProperty("SetRecord").SetValue(confSet, New DataSet)
+        ' The group and its members as they stand after the save.
+        Dim group As New DataSet
+        group.Tables.Add(confSet.SPD.SpdGrpSchema.TableName).Columns.Add("GUID", GetType(Guid))
+        group.Tables(0).Rows.Add(Guid.NewGuid)
+        Dim members As New DataSet
+        members.Tables.Add(confSet.SPD.SpdMemSchema.TableName).Columns.Add("GUID", GetType(Guid))
+        members.Tables(0).Rows.Add(Guid.NewGuid)
+        group.AcceptChanges()
+        members.AcceptChanges()
+        confSet.SPD.Group = group
+        confSet.SPD.Members = members
+        Assert.False(confSet.HasChanges)
+
+        members.Tables(0).Rows(0).Delete()
+
+        Assert.True(confSet.HasChanges)
+    End Sub
+
 End Class
