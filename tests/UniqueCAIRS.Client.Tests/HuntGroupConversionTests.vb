@@ -113,7 +113,7 @@ Public Class HuntGroupConversionTests
     End Sub
 
     ''' <summary>Creates a table or view as 016 describes it; a view's missing sources first.</summary>
-    Private Shared Sub Create(cs As String, tables As DataSet, name As String)
+    Friend Shared Sub Create(cs As String, tables As DataSet, name As String)
         If tables.Tables.Contains(name) Then
             Execute(cs, "CREATE TABLE [" & tables.Tables(name).TableName & "] (" & String.Join(", ", tables.Tables(name).Columns.Cast(Of DataColumn).Select(Function(c) "[" & c.ColumnName & "] " & RecordLockReleaseTests.SqlType(c.DataType))) & ")")
             Return
