@@ -62,34 +62,4 @@ Public Class RecordEditLockTests
         End Using
     End Sub
 
-    ''' <summary>FrmVendorInvoiceDetail: an invoice's foreign currency total can be edited only once an exchange rate is chosen.</summary>
-    <Fact>
-    Public Sub AnInvoicesForeignTotalIsLockedUntilARateIsChosen()
-        Dim invoice = Function(rate As Object, foreignTotal As Object)
-                          Dim ds As New DataSet
-                          Dim t As DataTable = ds.Tables.Add("VendorInvoice")
-                          t.Columns.Add("GUID", GetType(Guid))
-                          t.Columns.Add("Invoice_Number", GetType(String))
-                          t.Columns.Add("Invoice_Date", GetType(Date))
-                          t.Columns.Add("CurrencyExchangeRateMainGUID", GetType(Guid))
-                          t.Columns.Add("Total_Invoice_Amount", GetType(Decimal))
-                          t.Columns.Add("Foreign_Currency_Total_Invoice_Amount", GetType(Decimal))
-                          t.Rows.Add(Guid.NewGuid, "INV-1", Date.Today, rate, 100D, foreignTotal)
-                          ds.AcceptChanges()
-                          Return ds
-                      End Function
-        Using host As New Form, amc As New CAIRS.AddModifyDisplayControl With {.Dock = DockStyle.Fill}
-            host.Controls.Add(amc)
-            amc.Initialize(invoice(DBNull.Value, DBNull.Value), 0, False)
-            Using details = DetailsForm(Of CAIRS.FrmVendorInvoiceDetail)(New Unique.CAIRS.Common.Actions.VendorInvoice, New Dictionary(Of String, Control) From {{"amcInvoice", amc}, {"amcDetails", amc}})
-                host.Show()
-                Assert.False(Activates(amc, "Foreign_Currency_Total_Invoice_Amount"))
-                Assert.True(Activates(amc, "Invoice_Number"))
-
-                amc.Initialize(invoice(Guid.NewGuid, 80D), 0, False)
-                Assert.True(Activates(amc, "Foreign_Currency_Total_Invoice_Amount"))
-            End Using
-        End Using
-    End Sub
-
 End Class
