@@ -456,6 +456,7 @@ namespace Infragistics.Win.UltraWinGrid
                 combo.DropDown += Combo_DropDown;
                 combo.DropDownClosed += Combo_DropDownClosed;
             };
+            view.CellBeginEdit += ValueListCell_BeginEdit;
             view.KeyDown += (s, e) =>
             {
                 if (e.KeyCode == Keys.Escape && view.IsCurrentCellInEditMode && ActiveCell != null) ActiveCell.CancelUpdate();
@@ -532,6 +533,40 @@ namespace Infragistics.Win.UltraWinGrid
         {
             UltraGridCell cell = ActiveCell;
             if (cell != null) AfterCellListCloseUp?.Invoke(this, new CellEventArgs(cell));
+        }
+
+        /// <summary>
+        /// A cell with a value list (its own or its column's) is edited as the real grid's drop-down: its list drops down below
+        /// the cell (BeforeCellListDropDown may cancel that) and the item the user picks is the cell's value. Only a DropDown
+        /// column also takes typed text; any other takes no typing.
+        /// </summary>
+        private void ValueListCell_BeginEdit(object sender, DataGridViewCellCancelEventArgs e)
+        {
+            if (e.Cancel || !(grid.Columns[e.ColumnIndex].Tag is UltraGridColumn column)) return;
+            UltraGridCell cell = WrapRow(grid.Rows[e.RowIndex]).Cells[column];
+            if (!(cell.ValueList is ValueList list) || column.Style == ColumnStyle.DropDown) return;
+            e.Cancel = true;
+            CancelableCellEventArgs args = new CancelableCellEventArgs(cell);
+            BeforeCellListDropDown?.Invoke(this, args);
+            if (args.Cancel) return;
+            list.Activate(new CellListOwner(cell, list));
+            int index = -1;
+            list.GetText(cell.Value, ref index);
+            Rectangle r = grid.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, false);
+            BeginInvoke((Action)(() => list.DropDown(grid.RectangleToScreen(r), index, null)));
+        }
+
+        /// <summary>The cell whose list is dropped down: the item picked is written to it (as a user's edit, with its cell events).</summary>
+        private sealed class CellListOwner : IValueListOwner
+        {
+            private readonly UltraGridCell cell;
+            private readonly ValueList list;
+            public CellListOwner(UltraGridCell cell, ValueList list) { this.cell = cell; this.list = list; }
+            public Control Control { get { return cell.Row.Grid; } }
+            public Control EditControl { get { return cell.Row.Grid.GridView; } }
+            public void OnSelectedItemChanged() { }
+            public void OnSelectionChangeCommitted() { if (list.SelectedItem != null) cell.Value = list.SelectedItem.DataValue; }
+            public void OnCloseUp() { list.DeActivate(this); }
         }
 
         /// <summary>Lists band 0's summaries (over its rows) in a line below the grid.</summary>

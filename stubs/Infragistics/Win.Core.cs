@@ -327,7 +327,8 @@ namespace Infragistics.Win
             if (index < 0 && text != null) GetValue(text, ref index);
             if (index >= 0 && index < list.Items.Count) list.SelectedIndex = index;
             int rows = Math.Max(1, Math.Min(MaxDropDownItems, Math.Max(1, list.Items.Count)));
-            Size size = new Size(Math.Max(editAreaInScreenCoords.Width, 60), rows * list.ItemHeight + 4);
+            // Mono's list box lays its rows out taller, once shown, than the ItemHeight it gives before (18 for 14): a row it can't show whole is not shown, and picking it throws.
+            Size size = new Size(Math.Max(editAreaInScreenCoords.Width, 60), rows * (list.ItemHeight + 4) + 4);
             EventHandler commit = (s, e) =>
             {
                 if (list.SelectedIndex < 0) return;
