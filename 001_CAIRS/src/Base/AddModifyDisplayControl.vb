@@ -399,8 +399,10 @@ Partial Public Class AddModifyDisplayControl
 
     ''' <summary>
     ''' Captions from the table; the fields of the display table (or LstLimitFieldVisibility) are
-    ''' shown, GUID keys hidden; read-only columns (and all of them when the control is read-only)
-    ''' cannot be edited, unless the form overrides it (GridOverrideCellEditMode).
+    ''' shown, else those the display properties show (ColumnVisible) but the record's key; a shown
+    ''' field gets its drop-down list when the record's DataSet holds one; read-only columns (and
+    ''' all of them when the control is read-only) cannot be edited, unless the form overrides it
+    ''' (GridOverrideCellEditMode).
     ''' </summary>
     Private Sub FormatColumns()
         Dim table As DataTable = DisplayTable
@@ -411,7 +413,9 @@ Partial Public Class AddModifyDisplayControl
             If Not band.Columns.Exists(dc.ColumnName) Then Continue For
             Dim col As UltraGridColumn = band.Columns(dc.ColumnName)
             col.Header.Caption = dc.Caption
-            col.Hidden = (visibleFields IsNot Nothing AndAlso Not visibleFields.Contains(dc.ColumnName)) OrElse (dc.DataType Is GetType(Guid) AndAlso visibleFields Is Nothing)
+            col.Hidden = If(visibleFields Is Nothing, Not Unique.CAIRS.Common.Display.Properties.ColumnVisible(dc, True) OrElse table.PrimaryKey.Contains(dc) OrElse dc.ColumnName = "GUID", Not visibleFields.Contains(dc.ColumnName))
+            ' A shown field takes its list from the record's DataSet (its DropDown_ table); a text field's list only offers texts, the field still takes what is typed (a new site's name).
+            If Not col.Hidden AndAlso Displays.CheckForAndSetupDropdownIfFound(dc, m_displayData, m_grid, col, Nothing) AndAlso dc.DataType Is GetType(String) Then col.Style = ColumnStyle.DropDown
             Dim mode As Activation = If(m_isReadOnly, m_readOnlyActivation, If(dc.ReadOnly OrElse dc.AutoIncrement, Activation.NoEdit, Activation.AllowEdit))
             RaiseEvent GridOverrideCellEditMode(dc.ColumnName, mode)
             col.CellActivation = mode
