@@ -116,13 +116,13 @@ Public Class VendorMediaImportProject
   End Sub
 
   ''' <summary>
-  ''' When the base grouping is exactly the KEY1 column, the KEY0 column is appended. For example,
-  ''' "K1" becomes "K1,K0". Any other grouping is returned unchanged.
+  ''' When the base grouping is exactly the GUID column, the Import_Name column is appended. For example,
+  ''' "GUID" becomes "GUID,Import_Name". Any other grouping is returned unchanged.
   ''' </summary>
   Protected Overrides Function DoSummaryList_GroupByFields(ByVal p_modelState As Utilities.ModelState, ByVal displayKey As String) As String
     Dim groupByFields = MyBase.DoSummaryList_GroupByFields(p_modelState, displayKey)
-    If groupByFields = m_actionClass.DisplayList.SchemaRef.Fn(Common.Schema.VendorMediaImportProject.Fields.KEY1) Then
-      groupByFields &= "," & m_actionClass.DisplayList.SchemaRef.Fn(Common.Schema.VendorMediaImportProject.Fields.KEY0)
+    If groupByFields = m_actionClass.DisplayList.SchemaRef.Fn(Common.Schema.VendorMediaImportProject.Fields.GUID) Then
+      groupByFields &= "," & m_actionClass.DisplayList.SchemaRef.Fn(Common.Schema.VendorMediaImportProject.Fields.Import_Name)
     End If
     Return groupByFields
   End Function

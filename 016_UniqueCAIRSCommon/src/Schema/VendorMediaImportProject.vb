@@ -151,8 +151,6 @@ Namespace Schema
              Month
              Fiscal_Year
              Default_Install_Date
-             KEY1
-             KEY0
          End Enum
      End Class
 
