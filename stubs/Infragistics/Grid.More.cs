@@ -49,12 +49,25 @@ namespace Infragistics.Win.UltraWinGrid
             switch (SummaryType)
             {
                 case SummaryType.Count: return values.Count;
-                case SummaryType.Sum: return values.Sum(v => Convert.ToDecimal(v, CultureInfo.InvariantCulture));
-                case SummaryType.Average: return values.Count == 0 ? (object)DBNull.Value : values.Average(v => Convert.ToDecimal(v, CultureInfo.InvariantCulture));
+                case SummaryType.Sum: return Numbers(values).Sum();
+                case SummaryType.Average: return Numbers(values).Count == 0 ? (object)DBNull.Value : Numbers(values).Average();
                 case SummaryType.Minimum: return values.Count == 0 ? DBNull.Value : values.Min();
                 case SummaryType.Maximum: return values.Count == 0 ? DBNull.Value : values.Max();
                 default: return DBNull.Value;
             }
+        }
+
+        /// <summary>The values that are numbers; a sum or average leaves the others out (the summary menus put a Sum on their summary
+        /// band's first column only to show the caption "Totals" there, and that column may hold GUIDs).</summary>
+        private static List<decimal> Numbers(List<object> values)
+        {
+            var numbers = new List<decimal>();
+            foreach (object v in values)
+            {
+                try { numbers.Add(Convert.ToDecimal(v, CultureInfo.InvariantCulture)); }
+                catch (Exception e) when (e is InvalidCastException || e is FormatException) { }
+            }
+            return numbers;
         }
 
         internal string Format(object value)
