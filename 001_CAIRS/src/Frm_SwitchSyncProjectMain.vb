@@ -149,6 +149,16 @@ Partial Public Class Frm_SwitchSyncProjectMain
     End Sub
 
 #Region "General Details Tab"
+    ''' <summary>
+    ''' A new project's switch type and action, which the window reads as numbers before a switch or an action is chosen,
+    ''' and its hidden line ending start unset: their enums' zero value (EndOfLineCharacters: an unset value means CRLF).
+    ''' </summary>
+    Protected Overrides Sub ShowForm_SetOtherDefaultFieldValues()
+        For Each field As Fields In {Fields.SwitchType, Fields.Action, Fields.End_Of_Line_Characters}
+            m_frmDetails(field.ToString(), False, False) = 0
+        Next
+    End Sub
+
     Protected Overrides Sub ShowFormAfterDetailsLoadedSuccessfully()
         MyBase.ShowFormAfterDetailsLoadedSuccessfully()
         RemoveHandler m_frmDetails.amcDetails.TheGrid.AfterCellUpdate, AddressOf amcDetails_AfterCellUpdate
