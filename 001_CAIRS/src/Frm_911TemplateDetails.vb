@@ -74,7 +74,8 @@ Partial Public Class Frm_911TemplateDetails
 
         Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.CreateByHand.ToString, False, True, False) = False
         Dim templateFormat As Template911.Format911
-        templateFormat = CType(Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.Format_911.ToString, True, False, False), Template911.Format911)
+        ' A new template has no format yet (empty): it reads as the enum's zero value, as the main window reads an empty input source.
+        templateFormat = CType(ConvHelper.TryByte(Me.amcDetails.CurrentFieldValue(Schema.Interface911.Fields.Format_911.ToString, True, False, False), 0), Template911.Format911)
         ' Runs after the defaults above are written, so that format rules can hide, null or
         ' default them.
         FilterTemplateColumn(templateFormat)

@@ -300,7 +300,8 @@ Public Class Frm_911TemplateMain
     ''' save succeeds too.
     ''' </summary>
     Friend Overrides Function SaveAll(ByVal closeAfterSave As Boolean) As Boolean
-        Dim format911 As Unique.DTO.Table.Template911.Format911 = CType(m_frm911InterfaceTemplate.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString(), True, False, False), Unique.DTO.Table.Template911.Format911)
+        ' A new template saved with no format yet reads as the enum's zero value (the save's check then asks for it).
+        Dim format911 As Unique.DTO.Table.Template911.Format911 = CType(ConvHelper.TryByte(m_frm911InterfaceTemplate.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString(), True, False, False), 0), Unique.DTO.Table.Template911.Format911)
         ' The column mapping below is saved under the format now in the details form.
         m_LastFormatType = format911
 
@@ -339,7 +340,7 @@ Public Class Frm_911TemplateMain
     ''' details or column mapping. Reads the first row of the details data.
     ''' </summary>
     Private Function WasChangesToNENAandCSVChangeFile() As Boolean
-        Dim l_selectedFormat As Unique.DTO.Table.Template911.Format911 = CType(m_frm911InterfaceTemplate.amcDetails.DisplayData.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString), Unique.DTO.Table.Template911.Format911)
+        Dim l_selectedFormat As Unique.DTO.Table.Template911.Format911 = CType(ConvHelper.TryByte(m_frm911InterfaceTemplate.amcDetails.DisplayData.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString), 0), Unique.DTO.Table.Template911.Format911)
         If l_selectedFormat = Unique.DTO.Table.Template911.Format911.NENA OrElse l_selectedFormat = Unique.DTO.Table.Template911.Format911.CSV Then
             Dim l_selectedInitializeOrChange As Unique.DTO.Table.Template911.NENAStatus = CType(m_frm911InterfaceTemplate.amcDetails.DisplayData.Tables(0).Rows(0)(Unique.CAIRS.Common.Schema.Interface911.Fields.Initialize_or_Change.ToString), Unique.DTO.Table.Template911.NENAStatus)
             If l_selectedInitializeOrChange = Unique.DTO.Table.Template911.NENAStatus.I Then
