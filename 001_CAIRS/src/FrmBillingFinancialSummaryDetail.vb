@@ -51,14 +51,15 @@ Class FrmBillingFinancialSummaryDetail
         Return True
 
     End Function
+    ''' <summary>A new project's range is not typed yet (its dates are empty): it reads as today's.</summary>
     Public ReadOnly Property FromDate() As DateTime
         Get
-            Return MakeIt_From_Date(CDate(amcSubFormDerived.GridRow.Cells(4).Value))
+            Return MakeIt_From_Date(Unique.Utilities.ConvHelper.TryDate(amcSubFormDerived.GridRow.Cells(4).Value, Today))
         End Get
     End Property
     Public ReadOnly Property ToDate() As DateTime
         Get
-            Return MakeIt_To_Date(CDate(amcSubFormDerived.GridRow.Cells(5).Value))
+            Return MakeIt_To_Date(Unique.Utilities.ConvHelper.TryDate(amcSubFormDerived.GridRow.Cells(5).Value, Today))
         End Get
     End Property
     Public ReadOnly Property ProjectName() As String
