@@ -84,6 +84,10 @@ Public Class clsSetTypeDefinition
         dr(Schema.SetType.Fields.SuppressOperatingSystemRestart.ToString) = 0
         dr(Schema.SetType.Fields.OperatingSystemByte.ToString) = 0
         dr(Schema.SetType.Fields.SupervisorPassword.ToString) = 0
+        ' The remaining fields a set type requires (its group counts, Hidden) start at zero.
+        For Each dc As DataColumn In dt.Columns
+            If Not dc.AllowDBNull AndAlso dr.IsNull(dc) Then dr(dc) = 0
+        Next
         dt.Rows.Add(dr)
 
     End Sub
