@@ -306,6 +306,7 @@ Partial Public Class FrmGenericEditMain
     Protected Overridable Function CreateDetailsForm_AfterFormCreated(ByVal frmDetails As FrmGenericEditDetails) As FrmGenericEditDetails
         frmDetails.MdiParent = Me
         AddHandler frmDetails.AfterDetailsLoaded, AddressOf AfterDetailsLoaded
+        AddHandler frmDetails.AfterDataLoadedAsync, AddressOf AfterDetailsLoadedAsync
         AddHandler frmDetails.UpdateFormCaption, AddressOf UpdatingFormCaption
         AddHandler frmDetails.GridOverrideCellEditMode, AddressOf GridOverrideCellEditModeOnDetailsForm
         Return frmDetails
@@ -412,7 +413,8 @@ Partial Public Class FrmGenericEditMain
         Me.Show()
         Main.PositionToMainForm(Me, True)
         ShowDetails(False)
-        ShowFormAfterDetailsLoadedSuccessfully()
+        ' A record still loading asynchronously gets its after-load steps when the load ends (AfterDetailsLoadedAsync).
+        If m_frmDetails Is Nothing OrElse Not m_frmDetails.IsLoadingAsync Then ShowFormAfterDetailsLoadedSuccessfully()
         ListMenuReportsIfAvailable()
         ListFileAttachmentsIfAvailable()
     End Sub
@@ -420,6 +422,11 @@ Partial Public Class FrmGenericEditMain
     ''' <summary>Runs after the record was loaded and the window shown.</summary>
     Protected Overridable Sub ShowFormAfterDetailsLoadedSuccessfully()
         Me.BringToFront()
+    End Sub
+
+    ''' <summary>The details form's asynchronous load ended: a loaded record gets the after-load steps.</summary>
+    Private Sub AfterDetailsLoadedAsync(ByVal sender As Object, ByVal e As AfterDataLoadedAsyncEventArgs)
+        If e.Successful Then ShowFormAfterDetailsLoadedSuccessfully()
     End Sub
 
     ''' <summary>Shows the details form (savePreference: remember the details as the view to open with).</summary>
