@@ -562,6 +562,13 @@ Partial Public Class AddModifyDisplayControl
         If m_displayData Is Nothing Then Return False
         If Not m_displayData.HasChanges() AndAlso Not m_hasChanges Then Return True
         If validateData AndAlso Not ValidateAMCData(manageErrorsInternally) Then Return False
+        ' An empty Guid in a field the record does not require (an optional key) is saved as no value, as the lists' save check stores it (Binding.ADONet.Validation).
+        Dim record As DataRow = PrimaryDataRow
+        If record IsNot Nothing AndAlso record.RowState <> DataRowState.Deleted Then
+            For Each dc As DataColumn In record.Table.Columns
+                If dc.DataType Is GetType(Guid) AndAlso Not Unique.Utilities.Extenders.DataObject.Properties.ColumnRequired(dc) AndAlso Unique.Utilities.GuidHelper.IsGuidValueEmpty(record(dc)) Then CurrentFieldValue(dc.ColumnName, False, True, True) = DBNull.Value
+            Next
+        End If
 
         Dim saveModel As New Unique.Utilities.ModelState(actionKey)
         If m_modelState IsNot Nothing Then
