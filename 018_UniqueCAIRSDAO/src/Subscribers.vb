@@ -677,7 +677,7 @@ Public Class Subscribers : Inherits DAOBase
         ' user supplied filter for SubscriberDisabled is only applicable to this view.
         Dim disabledStatus = New Group(SearchOperator.OR)
         disabledStatus.AddItemToSearch(New SearchItem("Disabled", Operative.Equal, False))
-        disabledStatus.AddItemToSearch(New Item("Disabled", " IS ", System.DBNull.Value))
+        disabledStatus.AddItemToSearch(New Item("Disabled", " IS ", System.DBNull.Value, DbType.Boolean))
         searchGroup.AddGroupToSearch(disabledStatus)
 
         Dim orderBy = DoList_OrderByClause(modelState, DoList_OrderByClause())
