@@ -172,12 +172,12 @@ Public Class GridSize
     Private Function GetTotalRows() As Int16
         Dim hRow As New Unique.CAIRS.Common.Schema.CustomReportTemplateRow()
 
-        Return GetMaxValueInTableField(RawData.DtRow, hRow.Fn(Common.Schema.CustomReportTemplateRow.Fields.RowIndex))
+        Return GetMaxValueInTableField(RawData.DtRow, hRow.Fn(Common.Schema.CustomReportTemplateRow.Fields.Row_Index))
     End Function
     Private Function GetTotalColumns() As Int16
         Dim hClmn As New Unique.CAIRS.Common.Schema.CustomReportTemplateColumn
 
-        Return GetMaxValueInTableField(RawData.DtColumn, hClmn.Fn(Common.Schema.CustomReportTemplateColumn.Fields.ColumnIndex))
+        Return GetMaxValueInTableField(RawData.DtColumn, hClmn.Fn(Common.Schema.CustomReportTemplateColumn.Fields.Column_Index))
     End Function
     ''' <summary>
     ''' Returns -1 when the table has no rows or all of them are deleted. A null in the field makes

@@ -147,9 +147,9 @@ Namespace CustomReport.Base.Data
             ' Only the columns that apply to the current data category are shown. Any category
             ' other than table-and-field or workflow-field counts as a special value.
             Dim iDataCategoryType As DataCategoryType = GetDataCategoryType(m_helpCell.Values.DataCategory)
-            Dim csColAggregateOption As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.DataAggregateOption)
-            Dim csColRelatedTableGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedTableGUID)
-            Dim csColRelatedFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedFieldGUID)
+            Dim csColAggregateOption As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Data_Aggregate_Option)
+            Dim csColRelatedTableGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Related_Table_Data)
+            Dim csColRelatedFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Related_Field_Data)
             Dim csColWorkOrderFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.WorkOrderCustomFieldGUID)
 
             ' Hidden columns are skipped when edits are propagated, so this also decides which
@@ -398,23 +398,23 @@ Namespace CustomReport.Base.Data
                     ' A new special value resets the aggregate option and the table, field and
                     ' workflow links. These resets are queued and copied to every cell, even for
                     ' columns that are hidden.
-                    If changedCellColumn.ColumnName = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.SpecialDataValue) Then
+                    If changedCellColumn.ColumnName = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Special_Data_Value) Then
                         cellChangedDropdowns = True
-                        Dim csColAggregateOption As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.DataAggregateOption)
+                        Dim csColAggregateOption As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Data_Aggregate_Option)
                         ManageCellRowDataChanged_UpdateColumnByName(csColAggregateOption, CByte(CustomReportTemplateCell.DataAggregateOption.None), lstChangedDataColumn)
 
-                        Dim csColRelatedTableGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedTableGUID)
+                        Dim csColRelatedTableGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Related_Table_Data)
                         ManageCellRowDataChanged_UpdateColumnByName(csColRelatedTableGUID, DBNull.Value, lstChangedDataColumn)
 
-                        Dim csColRelatedFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedFieldGUID)
+                        Dim csColRelatedFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Related_Field_Data)
                         ManageCellRowDataChanged_UpdateColumnByName(csColRelatedFieldGUID, DBNull.Value, lstChangedDataColumn)
 
                         Dim csColWorkOrderFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.WorkOrderCustomFieldGUID)
                         ManageCellRowDataChanged_UpdateColumnByName(csColWorkOrderFieldGUID, DBNull.Value, lstChangedDataColumn)
-                    ElseIf changedCellColumn.ColumnName = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedTableGUID) Then
+                    ElseIf changedCellColumn.ColumnName = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Related_Table_Data) Then
                         'when the table changes, we also want to reset the related field guid
                         cellChangedDropdowns = True
-                        Dim csColRelatedFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.RelatedFieldGUID)
+                        Dim csColRelatedFieldGUID As String = m_helpCell.SchemaRef.Fn(CustomReportTemplateCell.Fields.Related_Field_Data)
                         ManageCellRowDataChanged_UpdateColumnByName(csColRelatedFieldGUID, DBNull.Value, lstChangedDataColumn)
                     End If
 
