@@ -91,19 +91,19 @@ Partial Public Class FrmDSNMain
     End Sub
 
     ''' <summary>
-    ''' Base defaults are applied first, so this value wins for the country field. Existing records
+    ''' Base defaults are applied first, so this value wins for the Publish Listing field. Existing records
     ''' are left unchanged.
     ''' </summary>
     Protected Overrides Sub ShowForm_SetOtherDefaultFieldValues()
 
         MyBase.ShowForm_SetOtherDefaultFieldValues()
         If m_frmDetails.IsNewRecord Then
-            Dim fnCountryID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.CountryGUID)
-            m_frmDetails.amcDetails.CurrentFieldValue(fnCountryID, False, False, False) = True
+            Dim fnPublishListing As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.Publish_Listing)
+            m_frmDetails.amcDetails.CurrentFieldValue(fnPublishListing, False, False, False) = True
         End If
     End Sub
     ''' <summary>
-    ''' Save-then-new creates a fresh blank record, so the country default is applied again; without
+    ''' Save-then-new creates a fresh blank record, so the Publish Listing default is applied again; without
     ''' this, only the first new record would get it.
     ''' </summary>
     Protected Overrides Sub SaveThenNew_AfterNew(newRecordGuid As Guid)
