@@ -298,9 +298,9 @@ Public Class FrmCustomReportTemplateMain
 
     Protected Overrides Sub ShowForm_SetOtherDefaultFieldValues()
         MyBase.ShowForm_SetOtherDefaultFieldValues()
-        ' Preselects the Display_Option drop list from the toolbar's display option, converted to
-        ' Short as the foreign key value.
-        m_frmDetails.CurrentFieldValue(Common.Schema.CustomReportTemplateMain.Fields.Display_Option.ToString, False) = CType(m_Toolbar.SettingsToolHelper.FormDisplayOptions, Short)
+        ' Preselects the hidden System_ID drop list (set only when a record is created) from the
+        ' toolbar's display option, converted to Short as the key of its SystemID item.
+        m_frmDetails.CurrentFieldValue(Common.Schema.CustomReportTemplateMain.Fields.System_ID.ToString, False) = CType(m_Toolbar.SettingsToolHelper.FormDisplayOptions, Short)
     End Sub
 
     Private WithEvents m_frmTemplateDetail As FrmCustomReportTemplateDetail

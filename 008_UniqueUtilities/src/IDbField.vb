@@ -82,6 +82,7 @@ Public Enum DbFieldDefault
     DBFalse = NumberZero
     DEFAULT_FALSE = NumberZero
     DefaultFalse = NumberZero
+    DefaultForDataType = NumberZero
     DefaultIsFALSE = NumberZero
     DefaultNo = NumberZero
     DefaultOff = NumberZero
@@ -174,7 +175,6 @@ Public Enum DbFieldDefault
     DefaultEmptyString = None
     DefaultEmptyZero = None
     DefaultField = None
-    DefaultForDataType = None
     DefaultKnownValue = None
     DefaultNull = None
     DefaultValue = None
