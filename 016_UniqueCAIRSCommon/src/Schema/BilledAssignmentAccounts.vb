@@ -246,8 +246,6 @@ Namespace Schema
           PayorTermGUID
           ID
           ActiveEndDate
-          ChargeTypeByte
-          BilledAssignmentFK
           BilledAssignAcctId
           BillingAcctGuid
           DtcBilledAccountState

@@ -148,7 +148,7 @@ Public Class BindAccountManagement
                 BindAccountManagement_AfterTargetCellUpdate_AccountNumber(e, helpAccount)
             Case helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.SubscriberGUID)
                 clearAccount = True
-            Case helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.ChargeTypeByte)
+            Case helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.ChargeType)
                 'must clear this out since we only allow displaying one at a time
                 clearAccount = True
             Case Else
@@ -206,11 +206,11 @@ Public Class BindAccountManagement
         ' row is treated as changed somewhere other than its start date.
         If String.IsNullOrEmpty(columnName) Then columnName = String.Empty
 
-        Dim chargeTypeFn As String = BilledAssignmentAccounts.Fields.ChargeTypeByte.ToString()
+        Dim chargeTypeFn As String = BilledAssignmentAccounts.Fields.ChargeType.ToString()
         Dim updatedChargeTypeByte As Byte? = ConvHelper.TryByte(targetRow.Value(chargeTypeFn))
         ' Rows without a charge type get no date handling.
         If Not updatedChargeTypeByte.HasValue Then Exit Sub
-        Dim startDateFn As String = BilledAssignmentAccounts.Fields.StartDate.ToString()
+        Dim startDateFn As String = BilledAssignmentAccounts.Fields.Billing_Start_Date.ToString()
         Dim updatedStartDate As Date? = ConvHelper.TryDate(targetRow.Value(startDateFn))
         'Set the start Date to today if Charge type changed and not start date column was not the one updated
         If updatedStartDate.HasValue AndAlso Not columnName = startDateFn Then Exit Sub
@@ -229,14 +229,14 @@ Public Class BindAccountManagement
                 If IsSameRow(currentRow, targetRow) Then Continue For
                 Dim currentRowChargeTypeByte As Byte? = ConvHelper.TryByte(currentRow.Value(chargeTypeFn))
                 If Not currentRowChargeTypeByte.HasValue Then Continue For
-                Dim currentRowEndDate As Date? = ConvHelper.TryDate(currentRow.Value(BilledAssignmentAccounts.Fields.EndDate.ToString()))
-                Dim currentRowStartDate As Date? = ConvHelper.TryDate(currentRow.Value(BilledAssignmentAccounts.Fields.StartDate.ToString()))
+                Dim currentRowEndDate As Date? = ConvHelper.TryDate(currentRow.Value(BilledAssignmentAccounts.Fields.Billing_End_Date.ToString()))
+                Dim currentRowStartDate As Date? = ConvHelper.TryDate(currentRow.Value(BilledAssignmentAccounts.Fields.Billing_Start_Date.ToString()))
                 ' A charge type byte of 0 on the edited row closes open rows of every charge type.
                 ' Otherwise only rows with the same charge type are touched.
                 If (currentRowChargeTypeByte.Value = updatedChargeTypeByte.Value OrElse updatedChargeTypeByte.Value = 0) Then
                     'If start date got changed => Any row without an end date => End date = Newly changed start date - 1 day.
                     If Not currentRowEndDate.HasValue AndAlso currentRowStartDate.HasValue AndAlso currentRowStartDate.Value < updatedStartDate.Value Then
-                        currentRow.Value(BilledAssignmentAccounts.Fields.EndDate.ToString()) = DateAdd(DateInterval.Day, -1, updatedStartDate.Value)
+                        currentRow.Value(BilledAssignmentAccounts.Fields.Billing_End_Date.ToString()) = DateAdd(DateInterval.Day, -1, updatedStartDate.Value)
                     End If
                 End If
             Next
@@ -559,7 +559,7 @@ Public Class BindAccountManagement
         End If
         cmd.AddFieldAndValue(helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.SubscriberGUID), helpAccount.Values.SubscriberGUID)
         cmd.AddFieldAndValue(helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID), helpAccount.Values.BillingAccountGUID)
-        cmd.AddFieldAndValue(helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.ChargeTypeByte), helpAccount.Values.ChargeType)
+        cmd.AddFieldAndValue(helpAccount.SchemaRef.Fn(BilledAssignmentAccounts.Fields.ChargeType), helpAccount.Values.ChargeType)
 
 
         ' A partial load asks only for the values already used in this column across all rows, for
@@ -598,9 +598,9 @@ Public Class BindAccountManagement
     Private Sub BindAccountManagement_BeforeTargetCellActivate(sender As Object, e As BeforeCellActivateEventArgs) Handles Me.BeforeTargetCellActivate
         Dim columnName As String = e.ColumnName
         Dim auSch As BilledAssignmentAccounts = New BilledAssignmentAccounts()
-        Dim chargeTypeFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.ChargeTypeByte)
-        Dim startDateFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.StartDate)
-        Dim endDateFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.EndDate)
+        Dim chargeTypeFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.ChargeType)
+        Dim startDateFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date)
+        Dim endDateFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.Billing_End_Date)
         Dim siteGuidFn As String = auSch.Fn(BilledAssignmentAccounts.Fields.SiteGUID)
 
         Dim siteGuidEmpty As Boolean = GuidHelper.IsGuidValueEmpty(e.TargetRow.GetValue(siteGuidFn))
@@ -804,8 +804,8 @@ Public Class BindAccountManagement
     End Function
 
     Private Sub AutoFillRowFromWorkOrderInfo(row As IUpdatableRow, newChargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType, Optional setStartDate As Boolean = True)
-        row.Value(BilledAssignmentAccounts.Fields.BilledAssignmentFK.ToString()) = BilledAssignmentGuid
-        row.Value(BilledAssignmentAccounts.Fields.ChargeTypeByte.ToString()) = newChargeType
+        row.Value(BilledAssignmentAccounts.Fields.BilledAssignmentGUID.ToString()) = BilledAssignmentGuid
+        row.Value(BilledAssignmentAccounts.Fields.ChargeType.ToString()) = newChargeType
         row.Value(BilledAssignmentAccounts.Fields.SiteGUID.ToString()) = WorkOrderInfo.SiteGUID
         ' An empty subscriber or organization on the work order leaves the row's current value in
         ' place.
@@ -821,7 +821,7 @@ Public Class BindAccountManagement
         ' The after-insert path passes False and lets AutoUpdateStartAndEndDates set today's date,
         ' which also closes earlier open periods of the same charge type.
         If setStartDate Then
-            row.Value(BilledAssignmentAccounts.Fields.StartDate.ToString()) = DateTime.Now.Date
+            row.Value(BilledAssignmentAccounts.Fields.Billing_Start_Date.ToString()) = DateTime.Now.Date
         End If
     End Sub
 
@@ -854,7 +854,7 @@ Public Class BindAccountManagement
         If DefaultChargeType.HasValue Then
             ' Set before the row exists on the grid; AfterRowInsert_SetDefaultValues writes it
             ' again as a byte.
-            e.NewRow.Value(BilledAssignmentAccounts.Fields.ChargeTypeByte.ToString()) = DefaultChargeType.Value
+            e.NewRow.Value(BilledAssignmentAccounts.Fields.ChargeType.ToString()) = DefaultChargeType.Value
         End If
     End Sub
 
@@ -863,10 +863,10 @@ Public Class BindAccountManagement
     End Sub
 
     Protected Overridable Sub AfterRowInsert_SetDefaultValues(sender As Object, newRow As ITargetRow)
-        newRow.Value(BilledAssignmentAccounts.Fields.BilledAssignmentFK.ToString()) = m_dataSource.BilledAssignmentGuid
+        newRow.Value(BilledAssignmentAccounts.Fields.BilledAssignmentGUID.ToString()) = m_dataSource.BilledAssignmentGuid
         ' Continue to passing the ChargeType for subform that does not allow user to select a ChargeType.
         If DefaultChargeType.HasValue Then
-            newRow.Value(BilledAssignmentAccounts.Fields.ChargeTypeByte.ToString()) = CByte(DefaultChargeType.Value)
+            newRow.Value(BilledAssignmentAccounts.Fields.ChargeType.ToString()) = CByte(DefaultChargeType.Value)
         End If
 
         ' Without a related form, only the parent key and the default charge type are set, and no
@@ -969,12 +969,12 @@ Public Class BindAccountManagement
         ' DefaultChargeType takes priority over the type derived from the account flags.
         If Not newChargeType.HasValue Then newChargeType = FrmMain.FillAccountingEntryInfo.GetEquipmentChargeType(IncludeAllChargeTypes)
         If newChargeType.HasValue Then
-            Dim existingValueByte As Byte? = ConvHelper.TryByte(cmd.TargetRow.Value(BilledAssignmentAccounts.Fields.ChargeTypeByte.ToString()))
+            Dim existingValueByte As Byte? = ConvHelper.TryByte(cmd.TargetRow.Value(BilledAssignmentAccounts.Fields.ChargeType.ToString()))
             Dim newValueByte As Byte = CByte(newChargeType.Value)
 
             ' Written only when it differs, so an unchanged charge type raises no cell update.
             If Not existingValueByte.HasValue OrElse existingValueByte.Value <> newValueByte Then
-                cmd.TargetRow.Value(BilledAssignmentAccounts.Fields.ChargeTypeByte.ToString()) = newValueByte
+                cmd.TargetRow.Value(BilledAssignmentAccounts.Fields.ChargeType.ToString()) = newValueByte
             End If
         End If
     End Sub
@@ -1025,7 +1025,7 @@ Public Class BindAccountManagement
         If Not defaultChargeType.HasValue Then Exit Sub
 
         Dim schema As BilledAssignmentAccounts = New BilledAssignmentAccounts()
-        newRow.Value(schema.Fn(BilledAssignmentAccounts.Fields.ChargeTypeByte)) = defaultChargeType.Value
+        newRow.Value(schema.Fn(BilledAssignmentAccounts.Fields.ChargeType)) = defaultChargeType.Value
         newRow.Value(schema.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID)) = FrmMain.FillAccountingEntryInfo.BillingAccountGuid
     End Sub
 
