@@ -50,7 +50,7 @@ namespace Infragistics.Win.UltraWinGrid
             set
             {
                 if (value) Activate();
-                else if (IsActiveCell) Row.Grid.GridView.CurrentCell = null;
+                else if (IsActiveCell) Row.View.CurrentCell = null;
             }
         }
     }

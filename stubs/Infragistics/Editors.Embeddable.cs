@@ -58,7 +58,7 @@ namespace Infragistics.Win
         {
             get
             {
-                DataGridView view = Cell?.Row.Grid.GridView;
+                DataGridView view = Cell?.Row.View;
                 if (view != null && Cell.IsInEditMode && view.EditingControl != null) return view.EditingControl.Text;
                 return Cell?.Text ?? string.Empty;
             }
@@ -80,7 +80,7 @@ namespace Infragistics.Win
         /// <summary>Ends the edit of the cell, keeping the typed value when applyChanges; False if the edit goes on.</summary>
         public bool ExitEditMode(bool forceExit, bool applyChanges)
         {
-            DataGridView view = Cell?.Row.Grid.GridView;
+            DataGridView view = Cell?.Row.View;
             if (view == null || !Cell.IsInEditMode) return true;
             if (!applyChanges) view.CancelEdit();
             bool ended = view.EndEdit();

@@ -66,9 +66,11 @@ namespace Infragistics.Win.UltraWinGrid
             set { maxLength = value; ApplyMaxLength(); }
         }
 
-        private void ApplyMaxLength()
+        private void ApplyMaxLength() { ApplyMaxLength(GridColumn); }
+
+        private void ApplyMaxLength(DataGridViewColumn gridColumn)
         {
-            if (GridColumn is DataGridViewTextBoxColumn textColumn && maxLength > 0) textColumn.MaxInputLength = maxLength;
+            if (gridColumn is DataGridViewTextBoxColumn textColumn && maxLength > 0) textColumn.MaxInputLength = maxLength;
         }
     }
 

@@ -5,6 +5,7 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using Infragistics.Shared;
 
@@ -335,6 +336,19 @@ namespace Infragistics.Win.UltraWinGrid
         internal void Attach(DataGridViewColumn gridColumn)
         {
             GridColumn = gridColumn;
+            ApplyTo(gridColumn);
+        }
+
+        /// <summary>The column of a view that shows the column's cells: its own, or the one a child view made for it.</summary>
+        internal DataGridViewColumn ColumnIn(DataGridView view)
+        {
+            if (GridColumn != null && GridColumn.DataGridView == view) return GridColumn;
+            return view.Columns.Cast<DataGridViewColumn>().FirstOrDefault(c => c.Tag == this);
+        }
+
+        /// <summary>Pushes the stored settings onto a DataGridViewColumn that shows the column (its own, or a child view's).</summary>
+        internal void ApplyTo(DataGridViewColumn gridColumn)
+        {
             gridColumn.Tag = this;
             if (header != null && header.Caption != null) gridColumn.HeaderText = header.Caption;
             header?.ShowCaption();
@@ -343,10 +357,10 @@ namespace Infragistics.Win.UltraWinGrid
             if (format != null) gridColumn.DefaultCellStyle.Format = format;
             if (nullText != null) gridColumn.DefaultCellStyle.NullValue = nullText;
             gridColumn.ReadOnly = cellActivation != Activation.AllowEdit;
-            ApplyMaxLength();
+            ApplyMaxLength(gridColumn);
             if (header != null && header.StoredVisiblePosition >= 0 && gridColumn.DataGridView != null)
                 gridColumn.DisplayIndex = Math.Min(header.StoredVisiblePosition, gridColumn.DataGridView.Columns.Count - 1);
-            Apply();
+            if (cellAppearance != null) cellAppearance.ApplyTo(gridColumn.DefaultCellStyle, gridColumn.DataGridView?.Font);
         }
 
         internal void Detach() { GridColumn = null; }

@@ -1,8 +1,8 @@
 // Stands in for more of Infragistics.Win.UltraWinGrid (Infragistics' data grid): summaries
 // (sums, counts, averages... of a band's column, listed below the grid), the data error details,
-// header check boxes, the row scroll region, the column's editor control, and the grid events
-// raised around activation, editing, selection, dragging, column moves and resizes. The grid
-// shows band 0 only, so a row has no child bands and no parent row.
+// header check boxes, the row scroll region, the column's editor control, the grid events
+// raised around activation, editing, selection, dragging, column moves and resizes, and a row's
+// child bands, parent row and expansion (Grid.Bands.cs shows the child rows).
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -128,19 +128,21 @@ namespace Infragistics.Win.UltraWinGrid
         public DataErrorInfo DataErrorInfo { get; internal set; }
     }
 
-    /// <summary>A child band of a row; the grid shows band 0 only, so rows have none.</summary>
+    /// <summary>A child band of a row: its rows under that row (read from the data source when first asked for).</summary>
     public class UltraGridChildBand
     {
-        internal UltraGridChildBand(UltraGridBand band, UltraGridRow parentRow, RowsCollection rows) { Band = band; ParentRow = parentRow; Rows = rows; }
+        internal UltraGridChildBand(UltraGridBand band, UltraGridRow parentRow) { Band = band; ParentRow = parentRow; }
         public UltraGridBand Band { get; }
-        public RowsCollection Rows { get; }
+        public RowsCollection Rows { get { return ParentRow.Grid.ChildViewOf(ParentRow, Band).Rows; } }
         public string Key { get { return Band.Key; } }
         public UltraGridRow ParentRow { get; }
     }
 
     public class ChildBandsCollection : IEnumerable<UltraGridChildBand>, IEnumerable
     {
-        private readonly List<UltraGridChildBand> bands = new List<UltraGridChildBand>();
+        private readonly List<UltraGridChildBand> bands;
+        internal ChildBandsCollection() : this(new List<UltraGridChildBand>()) { }
+        internal ChildBandsCollection(List<UltraGridChildBand> bands) { this.bands = bands; }
         public int Count { get { return bands.Count; } }
         public UltraGridChildBand this[int index] { get { return bands[index]; } }
         public UltraGridChildBand this[UltraGridBand band] { get { return bands.First(b => b.Band == band); } }
@@ -170,6 +172,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         public void ScrollRowIntoView(UltraGridRow row)
         {
+            if (row != null && row.ChildView != null) { ScrollRowIntoView(row.ParentRow); return; }
             if (row == null || !row.GridRow.Visible) return;
             DataGridView view = grid.GridView;
             if (!view.Rows[row.GridRow.Index].Displayed) view.FirstDisplayedScrollingRowIndex = row.GridRow.Index;
@@ -288,12 +291,12 @@ namespace Infragistics.Win.UltraWinGrid
         public IValueList ValueListResolved { get { return ValueList ?? (editor ?? Column.Editor)?.ValueList; } }
         /// <summary>The value the cell had before the edit in progress.</summary>
         public object OriginalValue { get { return GridCell.Value ?? DBNull.Value; } }
-        public bool CanEnterEditMode { get { return Activation == Activation.AllowEdit && !Row.Grid.GridView.ReadOnly && !Column.GridColumn.ReadOnly; } }
+        public bool CanEnterEditMode { get { return Activation == Activation.AllowEdit && !Row.View.ReadOnly && !GridCell.OwningColumn.ReadOnly; } }
         /// <summary>Whether the list of the cell's drop-down editor is open.</summary>
         public bool DroppedDown
         {
-            get { return IsInEditMode && Row.Grid.GridView.EditingControl is ComboBox combo && combo.DroppedDown; }
-            set { if (IsInEditMode && Row.Grid.GridView.EditingControl is ComboBox combo) combo.DroppedDown = value; }
+            get { return IsInEditMode && Row.View.EditingControl is ComboBox combo && combo.DroppedDown; }
+            set { if (IsInEditMode && Row.View.EditingControl is ComboBox combo) combo.DroppedDown = value; }
         }
         public CellDisplayStyle CellDisplayStyle { get { return cellDisplayStyle ?? Column.CellDisplayStyle; } set { cellDisplayStyle = value; } }
 
@@ -301,8 +304,8 @@ namespace Infragistics.Win.UltraWinGrid
         public void CancelUpdate()
         {
             if (!IsInEditMode) return;
-            Row.Grid.GridView.CancelEdit();
-            Row.Grid.GridView.EndEdit();
+            Row.View.CancelEdit();
+            Row.View.EndEdit();
             Row.Grid.OnAfterCellCancelUpdate(this);
         }
     }
@@ -318,11 +321,21 @@ namespace Infragistics.Win.UltraWinGrid
         public bool HasAppearance { get { return appearance != null; } }
         public bool HasCell(UltraGridColumn column) { return column != null && column.Band == Band; }
         public bool HasCell(string columnKey) { return Band.Columns.Exists(columnKey); }
-        public ChildBandsCollection ChildBands { get { return NoChildBands; } }
-        public UltraGridRow ParentRow { get { return null; } }
-        public bool HasChild() { return false; }
-        public bool HasChild(bool excludeHidden) { return false; }
-        public bool HasParent() { return false; }
+        /// <summary>The bands below the row's band whose rows the row's data row holds (a row of an UltraDataSource); none for other rows.</summary>
+        public ChildBandsCollection ChildBands
+        {
+            get
+            {
+                List<UltraGridBand> bands = grid.ChildBandsOf(this);
+                return bands.Count == 0 ? NoChildBands : new ChildBandsCollection(bands.Select(b => new UltraGridChildBand(b, this)).ToList());
+            }
+        }
+        /// <summary>The row the row is a child row of (null for a row of band 0).</summary>
+        public UltraGridRow ParentRow { get { return ChildView?.ParentRow; } }
+        /// <summary>Whether any child band of the row has rows.</summary>
+        public bool HasChild() { return HasChild(false); }
+        public bool HasChild(bool excludeHidden) { return ChildBands.Any(b => excludeHidden ? b.Rows.VisibleRowCount > 0 : b.Rows.Count > 0); }
+        public bool HasParent() { return ParentRow != null; }
         /// <summary>The text that stands for the row (in exports): the cells' texts of its visible columns.</summary>
         public string Description
         {
@@ -330,20 +343,35 @@ namespace Infragistics.Win.UltraWinGrid
             set { description = value; }
         }
         private string description;
-        /// <summary>Expanding raises the grid's BeforeRowExpanded, which may cancel it.</summary>
+        /// <summary>
+        /// Expanding raises the grid's BeforeRowExpanded, which may cancel it (a handler may add the child bands); an
+        /// expanded row shows the rows of its child bands beneath it, a collapsed one hides them.
+        /// </summary>
         public bool Expanded
         {
-            get { return expanded; }
+            get { return grid.IsExpanded(this); }
             set
             {
-                if (value && !expanded && !grid.RaiseBeforeRowExpanded(this)) return;
-                expanded = value;
+                if (value == Expanded) return;
+                if (value && !grid.RaiseBeforeRowExpanded(this)) return;
+                grid.SetExpanded(this, value);
             }
         }
-        private bool expanded;
         public bool IsExpanded { get { return Expanded; } }
-        public void ExpandAll() { Expanded = true; }
-        public void CollapseAll() { Expanded = false; }
+        /// <summary>Expands the row and, below it, every row of its child bands.</summary>
+        public void ExpandAll()
+        {
+            Expanded = true;
+            if (!Expanded) return;
+            foreach (UltraGridChildBand band in ChildBands)
+                foreach (UltraGridRow row in band.Rows) row.ExpandAll();
+        }
+        /// <summary>Collapses the row and the child rows shown below it.</summary>
+        public void CollapseAll()
+        {
+            foreach (UltraGridRow row in grid.ShownChildRowsOf(this)) row.CollapseAll();
+            Expanded = false;
+        }
         /// <summary>Whether the row's data is gone (deleted from its list).</summary>
         public bool IsDeleted { get { return GridRow.DataGridView == null || GridRow.Index < 0 || (ListObject is System.Data.DataRowView view && (view.Row.RowState == System.Data.DataRowState.Deleted || view.Row.RowState == System.Data.DataRowState.Detached)); } }
         public bool IsTemplateAddRow { get { return IsAddRow; } }
@@ -372,7 +400,8 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
-        public UltraGridRow ParentRow { get { return null; } }
+        /// <summary>The row whose child rows these are (null for the rows of band 0).</summary>
+        public UltraGridRow ParentRow { get; }
         public void CopyTo(UltraGridRow[] array, int index) { this.ToArray().CopyTo(array, index); }
     }
 

@@ -151,7 +151,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get
             {
-                Control editor = IsInEditMode ? Row.Grid.GridView.EditingControl : null;
+                Control editor = IsInEditMode ? Row.View.EditingControl : null;
                 if (editor is TextBoxBase box) return box.SelectedText;
                 if (editor is ComboBox combo) return combo.DropDownStyle == ComboBoxStyle.DropDownList ? combo.Text : combo.SelectedText;
                 return editor?.Text ?? string.Empty;
@@ -170,10 +170,11 @@ namespace Infragistics.Win.UltraWinGrid
 
     public partial class RowsCollection
     {
-        /// <summary>Expands every row; the grid has rows of band 0 only, so there are no child rows to recurse into.</summary>
+        /// <summary>Expands every row; recursive, the rows of their child bands below them too.</summary>
         public void ExpandAll(bool recursive)
         {
-            foreach (UltraGridRow row in this) row.ExpandAll();
+            foreach (UltraGridRow row in this)
+                if (recursive) row.ExpandAll(); else row.Expanded = true;
         }
 
         /// <summary>The rows of the given type in the bands from lowestBand to highestBand; the grid has data rows of band 0 only, and no group-by rows.</summary>
@@ -263,7 +264,11 @@ namespace Infragistics.Win.UltraWinGrid
 
     public partial class UltraGridRow
     {
-        /// <summary>The first or last child row; the grid shows band 0 only, so a row has none.</summary>
-        public UltraGridRow GetChild(ChildRow child) { return null; }
+        /// <summary>The first or last of the row's child rows (over its child bands in order), or null when it has none.</summary>
+        public UltraGridRow GetChild(ChildRow child)
+        {
+            List<UltraGridRow> rows = ChildBands.SelectMany(b => b.Rows).ToList();
+            return rows.Count == 0 ? null : child == ChildRow.First ? rows[0] : rows[rows.Count - 1];
+        }
     }
 }

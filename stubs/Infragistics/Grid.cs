@@ -1,6 +1,7 @@
 // Stands in for Infragistics.Win.UltraWinGrid.UltraGrid (Infragistics' data grid) over a
 // DataGridView: binding, bands, columns, rows, cells, selection, sorting, filtering and the grid
-// events the product handles.
+// events the product handles. Band 0's rows are the DataGridView's; the rows of child bands are
+// shown beneath their expanded parent row (Grid.Bands.cs).
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -12,7 +13,7 @@ using Infragistics.Shared;
 
 namespace Infragistics.Win.UltraWinGrid
 {
-    /// <summary>The data grid: a UserControl hosting a DataGridView that shows band 0 of the data source.</summary>
+    /// <summary>The data grid: a UserControl hosting a DataGridView that shows band 0 of the data source (and, below an expanded row, its child rows).</summary>
     [ToolboxItem(true)]
     public partial class UltraGrid : UserControl, ISupportInitialize
     {
@@ -102,6 +103,7 @@ namespace Infragistics.Win.UltraWinGrid
             grid.KeyUp += (s, e) => OnKeyUp(e);
             grid.KeyPress += (s, e) => OnKeyPress(e);
             HookMoreEvents();
+            HookChildRows();
         }
 
         /// <summary>The DataGridView, whose add row is not made current where the bound list already holds a row that the grid has yet to show.</summary>
@@ -199,6 +201,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (this.dataSource is UltraWinDataSource.UltraDataSource oldSource) oldSource.RootColumnAdded -= DataSource_RootColumnAdded;
             if (this.dataSource is UltraWinDataSource.UltraDataSource oldBands) oldBands.ChildBandChanged -= DataSource_ChildBandChanged;
             if (dataSource is UltraWinDataSource.UltraDataSource newSource) newSource.RootColumnAdded += DataSource_RootColumnAdded;
+            DropChildViews();
             if (dataSource is UltraWinDataSource.UltraDataSource newBands) { newBands.ChildBandChanged += DataSource_ChildBandChanged; AddChildBands(newBands.Band); }
             this.dataSource = dataSource;
             this.dataMember = dataMember ?? string.Empty;
@@ -257,8 +260,8 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>
         /// A child band of the bound data source gets its band in the layout (its parent's band as parent, a column
-        /// for each of its columns, in their order), as the real grid lists every band of the data; the DataGridView
-        /// shows band 0's rows only.
+        /// for each of its columns, in their order), as the real grid lists every band of the data; an expanded row
+        /// shows its rows of the band beneath it (Grid.Bands.cs).
         /// </summary>
         private void DataSource_ChildBandChanged(UltraWinDataSource.UltraDataBand dataBand) { LayoutBandOf(dataBand); }
 
@@ -286,6 +289,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (InitializeRow != null)
                 foreach (UltraGridRow row in Rows) InitializeRow(this, new InitializeRowEventArgs(row, false));
             lastActiveRowIndex = grid.CurrentCell?.RowIndex ?? -1;
+            LayoutChildViews();
         }
 
         /// <summary>Gives every DataGridViewColumn its band column (made for new fields) and adds the unbound band columns.</summary>
@@ -325,7 +329,7 @@ namespace Infragistics.Win.UltraWinGrid
             grid.AllowUserToAddRows = addNew != AllowAddNew.Default && addNew != AllowAddNew.No && dataSource != null;
             grid.AllowUserToDeleteRows = db(x => x.AllowDelete) != DefaultableBoolean.False;
             grid.ReadOnly = db(x => x.AllowUpdate) == DefaultableBoolean.False;
-            grid.RowHeadersVisible = db(x => x.RowSelectors) != DefaultableBoolean.False;
+            grid.RowHeadersVisible = db(x => x.RowSelectors) != DefaultableBoolean.False || HasChildBands(displayLayout.Bands.EnsureBand0());
 
             CellClickAction click = b != null && b.CellClickAction != CellClickAction.Default ? b.CellClickAction : o.CellClickAction;
             grid.SelectionMode = click == CellClickAction.CellSelect || click == CellClickAction.Edit || click == CellClickAction.EditAndSelectText
@@ -442,7 +446,8 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (gridRow == null || gridRow.Index < 0 && gridRow.DataGridView != null) return null;
             UltraGridRow row;
-            if (!rowWrappers.TryGetValue(gridRow, out row)) rowWrappers[gridRow] = row = new UltraGridRow(this, gridRow);
+            if (!rowWrappers.TryGetValue(gridRow, out row))
+                rowWrappers[gridRow] = row = gridRow.DataGridView?.Tag is ChildRowsView childView && gridRow.DataGridView != grid ? new UltraGridRow(this, gridRow, childView) : new UltraGridRow(this, gridRow);
             return row;
         }
 
@@ -454,10 +459,10 @@ namespace Infragistics.Win.UltraWinGrid
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public UltraGridRow ActiveRow
         {
-            get { return grid.CurrentRow == null || grid.CurrentRow.IsNewRow ? null : WrapRow(grid.CurrentRow); }
+            get { DataGridView view = ActiveView; return view.CurrentRow == null || view.CurrentRow.IsNewRow ? null : WrapRow(view.CurrentRow); }
             set
             {
-                if (value == null) { grid.CurrentCell = null; return; }
+                if (value == null) { if (ActiveView != grid) ActiveView.CurrentCell = null; grid.CurrentCell = null; ActiveView = grid; return; }
                 value.Activate();
             }
         }
@@ -467,13 +472,13 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get
             {
-                DataGridViewCell cell = grid.CurrentCell;
+                DataGridViewCell cell = ActiveView.CurrentCell;
                 if (cell == null || cell.OwningRow.IsNewRow) return null;
                 return WrapRow(cell.OwningRow).Cells[cell.ColumnIndex];
             }
             set
             {
-                if (value == null) grid.CurrentCell = null;
+                if (value == null) ActiveRow = null;
                 else value.Activate();
             }
         }
@@ -761,6 +766,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void Grid_CellFormatting(object sender, DataGridViewCellFormattingEventArgs e)
         {
+            DataGridView grid = (DataGridView)sender;
             if (e.ColumnIndex < 0 || e.RowIndex < 0) return;
             UltraGridColumn column = grid.Columns[e.ColumnIndex].Tag as UltraGridColumn;
             UltraGridRow row;
@@ -842,6 +848,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void Grid_DataError(object sender, DataGridViewDataErrorEventArgs e)
         {
+            DataGridView grid = (DataGridView)sender;
             ErrorEventArgs args = new ErrorEventArgs(e.Exception, e.Exception?.Message);
             if (e.RowIndex >= 0 && e.RowIndex < grid.Rows.Count && !grid.Rows[e.RowIndex].IsNewRow)
             {
@@ -858,36 +865,43 @@ namespace Infragistics.Win.UltraWinGrid
 
         protected override void Dispose(bool disposing)
         {
-            if (disposing) rowWrappers.Clear();
+            if (disposing) { rowWrappers.Clear(); DropChildViews(); }
             base.Dispose(disposing);
         }
     }
 
-    /// <summary>The rows of band 0, in display order.</summary>
+    /// <summary>The rows of band 0, or of a child band under one parent row, in display order.</summary>
     public partial class RowsCollection : IEnumerable<UltraGridRow>, IEnumerable
     {
         private readonly UltraGrid grid;
+        private readonly UltraGrid.ChildRowsView childView;
         internal RowsCollection(UltraGrid grid) { this.grid = grid; }
+        /// <summary>The rows of a child band that a child view shows under their parent row.</summary>
+        internal RowsCollection(UltraGrid grid, UltraGrid.ChildRowsView childView) { this.grid = grid; this.childView = childView; }
 
-        public int Count { get { return grid.DataRows.Count(); } }
-        public UltraGridRow this[int index] { get { return grid.WrapRow(grid.DataRows.ElementAt(index)); } }
-        public UltraGridBand Band { get { return grid.DisplayLayout.Bands.EnsureBand0(); } }
-        public int VisibleRowCount { get { return grid.DataRows.Count(r => r.Visible); } }
+        private DataGridView view { get { return childView?.View; } }
+        private UltraGridBand band { get { return childView?.Band; } }
+        private DataGridView View { get { return view ?? grid.GridView; } }
+        private IEnumerable<DataGridViewRow> DataRows { get { return view == null ? grid.DataRows : view.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow); } }
+        public int Count { get { return DataRows.Count(); } }
+        public UltraGridRow this[int index] { get { return grid.WrapRow(DataRows.ElementAt(index)); } }
+        public UltraGridBand Band { get { return band ?? grid.DisplayLayout.Bands.EnsureBand0(); } }
+        public int VisibleRowCount { get { return DataRows.Count(r => r.Visible); } }
         /// <summary>The height of the area the rows take: the header plus the visible rows.</summary>
-        public int CardAreaHeight { get { return grid.GridView.ColumnHeadersHeight + grid.DataRows.Where(r => r.Visible).Sum(r => r.Height); } }
+        public int CardAreaHeight { get { return View.ColumnHeadersHeight + DataRows.Where(r => r.Visible).Sum(r => r.Height); } }
         public UltraGridRow[] All { get { return this.ToArray(); } }
 
         /// <summary>The visible row at a position counted among visible rows only, or null.</summary>
         public UltraGridRow GetRowAtVisibleIndex(int visibleIndex)
         {
-            DataGridViewRow r = grid.DataRows.Where(x => x.Visible).ElementAtOrDefault(visibleIndex);
+            DataGridViewRow r = DataRows.Where(x => x.Visible).ElementAtOrDefault(visibleIndex);
             return r == null ? null : grid.WrapRow(r);
         }
 
         /// <summary>The visible row offset rows away from the given one, or null past either end.</summary>
         public UltraGridRow GetRowAtVisibleIndexOffset(UltraGridRow row, int offset)
         {
-            List<DataGridViewRow> visible = grid.DataRows.Where(x => x.Visible).ToList();
+            List<DataGridViewRow> visible = DataRows.Where(x => x.Visible).ToList();
             int pos = row == null ? -1 : visible.IndexOf(row.GridRow);
             if (pos < 0) return null;
             int target = pos + offset;
@@ -903,12 +917,12 @@ namespace Infragistics.Win.UltraWinGrid
         public void Refresh(RefreshRow action)
         {
             foreach (UltraGridRow row in this.ToArray()) row.Refresh(action);
-            if (action == RefreshRow.ReloadData) grid.GridView.Refresh();
+            if (action == RefreshRow.ReloadData) View.Refresh();
         }
 
         public void Refresh(RefreshRow action, bool recursive) { Refresh(action); }
 
-        public RowEnumerator GetEnumerator() { return new RowEnumerator(grid.DataRows.Select(r => grid.WrapRow(r)).ToList()); }
+        public RowEnumerator GetEnumerator() { return new RowEnumerator(DataRows.Select(r => grid.WrapRow(r)).ToList()); }
         IEnumerator<UltraGridRow> IEnumerable<UltraGridRow>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
@@ -937,20 +951,28 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal UltraGridRow(UltraGrid grid, DataGridViewRow gridRow) { this.grid = grid; GridRow = gridRow; }
 
+        /// <summary>A row of a child band, shown by the child view under its parent row.</summary>
+        internal UltraGridRow(UltraGrid grid, DataGridViewRow gridRow, UltraGrid.ChildRowsView childView) : this(grid, gridRow) { ChildView = childView; }
+
         internal DataGridViewRow GridRow { get; }
+        /// <summary>The child view that shows the row (null for a row of band 0).</summary>
+        internal UltraGrid.ChildRowsView ChildView { get; }
+        /// <summary>The DataGridView that shows the row: the grid's own, or its child view's.</summary>
+        internal DataGridView View { get { return ChildView?.View ?? grid.GridView; } }
+        private IEnumerable<DataGridViewRow> ViewRows { get { return ChildView == null ? grid.DataRows : ChildView.View.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow); } }
         internal bool HiddenByCode { get; private set; }
         public UltraGrid Grid { get { return grid; } }
-        public UltraGridBand Band { get { return grid.DisplayLayout.Bands.EnsureBand0(); } }
-        public RowsCollection ParentCollection { get { return grid.Rows; } }
+        public UltraGridBand Band { get { return ChildView?.Band ?? grid.DisplayLayout.Bands.EnsureBand0(); } }
+        public RowsCollection ParentCollection { get { return ChildView?.Rows ?? grid.Rows; } }
         public CellsCollection Cells { get { return cells ?? (cells = new CellsCollection(this)); } }
         public object ListObject { get { return GridRow.DataBoundItem is UltraGrid.ValueItem item ? item.Value : GridRow.DataBoundItem; } }
-        public int Index { get { return grid.DataRows.TakeWhile(r => r != GridRow).Count(); } }
+        public int Index { get { return ViewRows.TakeWhile(r => r != GridRow).Count(); } }
         public int ListIndex { get { return GridRow.DataBoundItem == null ? -1 : GridRow.Index; } }
-        public int VisibleIndex { get { return GridRow.Visible ? grid.DataRows.Where(r => r.Visible).TakeWhile(r => r != GridRow).Count() : -1; } }
+        public int VisibleIndex { get { return GridRow.Visible ? ViewRows.Where(r => r.Visible).TakeWhile(r => r != GridRow).Count() : -1; } }
         public bool IsDataRow { get { return true; } }
         public bool IsGroupByRow { get { return false; } }
         public bool IsAddRow { get { return GridRow.IsNewRow; } }
-        public bool IsActiveRow { get { return grid.GridView.CurrentRow == GridRow; } }
+        public bool IsActiveRow { get { return grid.ActiveView == View && View.CurrentRow == GridRow; } }
         public bool IsFilteredOut { get; internal set; }
         public int Height { get { return GridRow.Height; } set { GridRow.Height = value; } }
 
@@ -975,13 +997,13 @@ namespace Infragistics.Win.UltraWinGrid
         {
             {
                 if (GridRow.Visible == visible) return;
-                DataGridView view = grid.GridView;
-                CurrencyManager cm = grid.BoundCurrencyManager;
+                DataGridView view = View;
+                CurrencyManager cm = ChildView == null ? grid.BoundCurrencyManager : ChildView.CurrencyManager;
                 if (!visible && (view.CurrentRow == GridRow || (cm != null && cm.Position == GridRow.Index)))
                 {
                     // The DataGridView can't hide the row at the binding position: the position
                     // moves to another visible row first, or binding is suspended while hiding.
-                    DataGridViewRow other = grid.DataRows.FirstOrDefault(r => r != GridRow && r.Visible);
+                    DataGridViewRow other = ViewRows.FirstOrDefault(r => r != GridRow && r.Visible);
                     if (other != null && other.Cells.Cast<DataGridViewCell>().Any(c => c.Visible))
                     {
                         view.CurrentCell = other.Cells.Cast<DataGridViewCell>().First(c => c.Visible);
@@ -1002,13 +1024,13 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance Appearance
         {
             get { return appearance ?? (appearance = new Appearance()); }
-            set { appearance = value; grid.GridView.InvalidateRow(GridRow.Index); }
+            set { appearance = value; View.InvalidateRow(GridRow.Index); }
         }
 
         public Appearance CellAppearance
         {
             get { return cellAppearance ?? (cellAppearance = new Appearance()); }
-            set { cellAppearance = value; grid.GridView.InvalidateRow(GridRow.Index); }
+            set { cellAppearance = value; View.InvalidateRow(GridRow.Index); }
         }
 
         internal void ApplyAppearances(DataGridViewCellStyle style, int columnIndex)
@@ -1025,18 +1047,20 @@ namespace Infragistics.Win.UltraWinGrid
             if (!GridRow.Visible) return false;
             DataGridViewCell first = GridRow.Cells.Cast<DataGridViewCell>().Where(c => c.Visible).OrderBy(c => c.OwningColumn.DisplayIndex).FirstOrDefault();
             if (first == null) return false;
-            grid.GridView.CurrentCell = first;
+            View.CurrentCell = first;
+            grid.ActiveView = View;
             return true;
         }
 
         /// <summary>Commits pending changes of the row to its data source.</summary>
         public bool Update()
         {
+            if (IsActiveRow && ChildView != null) { View.EndEdit(); return ChildView.CommitCurrentRow(); }
             if (IsActiveRow) { grid.GridView.EndEdit(); return grid.CommitCurrentRow(); }
             return true;
         }
 
-        public void CancelUpdate() { if (IsActiveRow) grid.GridView.CancelEdit(); }
+        public void CancelUpdate() { if (IsActiveRow) View.CancelEdit(); }
 
         /// <summary>Deletes the row from the grid and its data source, after asking when displayPrompt is set.</summary>
         public bool Delete(bool displayPrompt)
@@ -1050,20 +1074,20 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal void RemoveFromGrid()
         {
-            if (GridRow.DataGridView != null && !GridRow.IsNewRow) grid.GridView.Rows.Remove(GridRow);
+            if (GridRow.DataGridView != null && !GridRow.IsNewRow) View.Rows.Remove(GridRow);
         }
 
         public void Refresh(RefreshRow action)
         {
             if (GridRow.DataGridView == null) return;
             if (action != RefreshRow.RefreshDisplay) grid.RaiseInitializeRow(this);
-            grid.GridView.InvalidateRow(GridRow.Index);
+            View.InvalidateRow(GridRow.Index);
         }
 
         public void Refresh() { Refresh(RefreshRow.RefreshDisplay); }
 
-        public bool HasNextSibling() { return grid.DataRows.SkipWhile(r => r != GridRow).Skip(1).Any(); }
-        public bool HasPrevSibling() { return grid.DataRows.TakeWhile(r => r != GridRow).Any(); }
+        public bool HasNextSibling() { return ViewRows.SkipWhile(r => r != GridRow).Skip(1).Any(); }
+        public bool HasPrevSibling() { return ViewRows.TakeWhile(r => r != GridRow).Any(); }
     }
 
     public class CellsCollection : IEnumerable<UltraGridCell>, IEnumerable
@@ -1087,7 +1111,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get
             {
-                DataGridViewColumn gridColumn = row.Grid.GridView.Columns[index];
+                DataGridViewColumn gridColumn = row.View.Columns[index];
                 UltraGridColumn column = gridColumn.Tag as UltraGridColumn ?? row.Band.Columns[index];
                 return this[column];
             }
@@ -1097,7 +1121,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal Appearance PeekAppearance(int columnIndex)
         {
             foreach (KeyValuePair<UltraGridColumn, UltraGridCell> pair in cells)
-                if (pair.Key.GridColumn != null && pair.Key.GridColumn.Index == columnIndex) return pair.Value.PeekAppearance;
+                if (pair.Key.ColumnIn(row.View)?.Index == columnIndex) return pair.Value.PeekAppearance;
             return null;
         }
 
@@ -1124,6 +1148,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get
             {
+                if (Row.ChildView != null) return Row.GridRow.Cells[Row.ChildView.ColumnOf(Column).Index];
                 if (Column.GridColumn == null || Column.GridColumn.DataGridView == null) Row.Grid.AttachUnboundColumn(Column);
                 return Row.GridRow.Cells[Column.GridColumn.Index];
             }
@@ -1157,7 +1182,7 @@ namespace Infragistics.Win.UltraWinGrid
         public IValueList ValueList
         {
             get { return valueList ?? Column.ValueList; }
-            set { valueList = value; Row.Grid.GridView.InvalidateCell(GridCell); }
+            set { valueList = value; Row.View.InvalidateCell(GridCell); }
         }
         private IValueList valueList;
 
@@ -1165,7 +1190,7 @@ namespace Infragistics.Win.UltraWinGrid
         public EmbeddableEditorBase Editor
         {
             get { return editor; }
-            set { editor = value; Row.Grid.GridView.InvalidateCell(GridCell); }
+            set { editor = value; Row.View.InvalidateCell(GridCell); }
         }
 
         /// <summary>The editor that shows and edits the cell: its own, the column's, or a text editor.</summary>
@@ -1188,7 +1213,7 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance Appearance
         {
             get { return appearance ?? (appearance = new Appearance()); }
-            set { appearance = value; Row.Grid.GridView.InvalidateCell(GridCell); }
+            set { appearance = value; Row.View.InvalidateCell(GridCell); }
         }
 
         internal Appearance PeekAppearance { get { return appearance; } }
@@ -1196,18 +1221,19 @@ namespace Infragistics.Win.UltraWinGrid
         public bool Selected { get { return GridCell.Selected; } set { GridCell.Selected = value; } }
         public bool IsInEditMode { get { return GridCell.IsInEditMode; } }
         public bool Hidden { get { return Column.Hidden || Row.Hidden; } }
-        public bool IsActiveCell { get { return Row.Grid.GridView.CurrentCell == GridCell; } }
+        public bool IsActiveCell { get { return Row.View.CurrentCell == GridCell; } }
         public string ToolTipText { get { return GridCell.ToolTipText; } set { GridCell.ToolTipText = value; } }
 
         public bool Activate()
         {
             DataGridViewCell cell = GridCell;
             if (!cell.Visible) return false;
-            Row.Grid.GridView.CurrentCell = cell;
+            Row.View.CurrentCell = cell;
+            Row.Grid.ActiveView = Row.View;
             return true;
         }
 
-        public void Refresh() { Row.Grid.GridView.InvalidateCell(GridCell); }
+        public void Refresh() { Row.View.InvalidateCell(GridCell); }
     }
 
     /// <summary>The selected rows, cells and columns of the grid.</summary>
@@ -1226,7 +1252,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal SelectedRowsCollection(UltraGrid grid) { this.grid = grid; }
         private List<UltraGridRow> Items
         {
-            get { return grid.DataRows.Where(r => r.Selected).Select(r => grid.WrapRow(r)).ToList(); }
+            get { return grid.AllDataRows.Where(r => r.Selected).Select(r => grid.WrapRow(r)).ToList(); }
         }
         public int Count { get { return Items.Count; } }
         public UltraGridRow this[int index] { get { return Items[index]; } }
@@ -1288,14 +1314,22 @@ namespace Infragistics.Win.UltraWinGrid
             if (!Rect.Contains(point)) return null;
             DataGridView view = grid.GridView;
             Point p = new Point(point.X - view.Left, point.Y - view.Top);
+            // A point in the child rows shown below a row is in the child view that shows them; rectangles are the grid's.
+            Point offset = new Point(view.Left, view.Top);
+            for (DataGridView inner = grid.ChildViewAt(view, p); inner != null; inner = grid.ChildViewAt(view, p))
+            {
+                p.Offset(-inner.Left, -inner.Top);
+                offset.Offset(inner.Left, inner.Top);
+                view = inner;
+            }
+            Func<Rectangle, Rectangle> r = x => new Rectangle(x.X + offset.X, x.Y + offset.Y, x.Width, x.Height);
             DataGridView.HitTestInfo hit = view.HitTest(p.X, p.Y);
             switch (hit.Type)
             {
                 case DataGridViewHitTestType.ColumnHeader:
                 {
                     UltraGridColumn column = view.Columns[hit.ColumnIndex].Tag as UltraGridColumn;
-                    Rectangle r = view.GetCellDisplayRectangle(hit.ColumnIndex, -1, false);
-                    HeaderUIElement header = new HeaderUIElement(this, r, column);
+                    HeaderUIElement header = new HeaderUIElement(this, r(view.GetCellDisplayRectangle(hit.ColumnIndex, -1, false)), column);
                     return header;
                 }
                 case DataGridViewHitTestType.Cell:
@@ -1304,12 +1338,12 @@ namespace Infragistics.Win.UltraWinGrid
                     DataGridViewRow gridRow = view.Rows[hit.RowIndex];
                     if (gridRow.IsNewRow) return this;
                     UltraGridRow row = grid.WrapRow(gridRow);
-                    RowUIElement rowElement = new RowUIElement(this, view.GetRowDisplayRectangle(hit.RowIndex, false), row);
+                    RowUIElement rowElement = new RowUIElement(this, r(view.GetRowDisplayRectangle(hit.RowIndex, false)), row);
                     if (hit.Type == DataGridViewHitTestType.RowHeader)
-                        return new RowSelectorUIElement(rowElement, view.GetCellDisplayRectangle(-1, hit.RowIndex, false), row);
+                        return new RowSelectorUIElement(rowElement, r(view.GetCellDisplayRectangle(-1, hit.RowIndex, false)), row);
                     UltraGridCell cell = row.Cells[hit.ColumnIndex];
-                    CellUIElement cellElement = new CellUIElement(rowElement, view.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false), cell);
-                    return cellElement.ElementFromPoint(p) ?? cellElement;
+                    CellUIElement cellElement = new CellUIElement(rowElement, r(view.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false)), cell);
+                    return cellElement.ElementFromPoint(new Point(p.X + offset.X, p.Y + offset.Y)) ?? cellElement;
                 }
                 default:
                     return this;
