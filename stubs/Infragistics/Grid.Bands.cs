@@ -303,9 +303,9 @@ namespace Infragistics.Win.UltraWinGrid
             ILookup<object, ChildRowsView> below = childViews.Values.Where(v => v.ParentView == view).ToLookup(v => v.ParentItem);
             if (!expandable && below.Count == 0) return;
             bool verticalBar = view.Controls.OfType<VScrollBar>().Any(b => b.Visible);
-            foreach (DataGridViewRow r in view.Rows)
+            foreach (DataGridViewRow r in view.Rows.Cast<DataGridViewRow>().ToList())
             {
-                if (r.IsNewRow) continue;
+                if (r.IsNewRow || r.DataGridView != view) continue;
                 object item = r.DataBoundItem;
                 bool expanded = item != null && expandedItems.Contains(item);
                 if (expandable)
@@ -448,7 +448,8 @@ namespace Infragistics.Win.UltraWinGrid
             };
             view.SelectionChanged += (s, e) =>
             {
-                if (childView.Binding || clearingSelection) return;
+                // The view's own selection of a row as it binds or shows is not the user's: only the user's moves the selection here.
+                if (childView.Binding || clearingSelection || (!view.ContainsFocus && Control.MouseButtons == MouseButtons.None)) return;
                 if (view.SelectedCells.Count > 0) ClearSelectionExcept(view);
                 AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(view.SelectionMode == DataGridViewSelectionMode.FullRowSelect ? typeof(UltraGridRow) : typeof(UltraGridCell)));
             };

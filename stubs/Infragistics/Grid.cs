@@ -263,7 +263,12 @@ namespace Infragistics.Win.UltraWinGrid
         /// for each of its columns, in their order), as the real grid lists every band of the data; an expanded row
         /// shows its rows of the band beneath it (Grid.Bands.cs).
         /// </summary>
-        private void DataSource_ChildBandChanged(UltraWinDataSource.UltraDataBand dataBand) { LayoutBandOf(dataBand); }
+        private void DataSource_ChildBandChanged(UltraWinDataSource.UltraDataBand dataBand)
+        {
+            LayoutBandOf(dataBand);
+            if (HasChildBands(displayLayout.Bands.EnsureBand0())) grid.RowHeadersVisible = true;
+            LayoutChildViews();
+        }
 
         private UltraGridBand LayoutBandOf(UltraWinDataSource.UltraDataBand dataBand)
         {
