@@ -25,13 +25,29 @@ Public Class GridChildRowsMenuTests
             Return Me(row)
         End Function
 
+        ''' <summary>The menu's tree as InitForm makes and loads it (CreateTreeController, the detail band below the summary band, LoadTreeDataAsync), its lists answered here.</summary>
+        Public Sub LoadAsTheMenuDoes()
+            m_treeController = CreateTreeController(ListActionKey)
+            GetType(UniqueGridTreeController).GetField("m_customLoadDelegate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(m_treeController, New UniqueGridTreeController.LoadDataDelegate(AddressOf Answer))
+            CreateTreeControllerChildBands(m_treeController)
+            LoadTreeDataAsync(m_treeController)
+        End Sub
+
+        ''' <summary>The GUIDs the menu's open looked its orders up with (WorkOrder.SELECT.DTO's GUID, SelectedGuidInRow), noted in place of that look-up, which needs a database.</summary>
+        Public ReadOnly Opened As New List(Of Guid)
+
+        Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As UltraGridRow)
+            If Me(row) Then Opened.Add(SelectedGuidInRow(row)) Else MyBase.EditSelectedRecord_CreateAndShowEditForm(row)
+        End Sub
+
         Private Sub Answer(ByVal model As ModelState)
             For Each list As ModelState In If(model.ModelList.Count > 0, model.ModelList.Cast(Of ModelState), {model})
                 Dim t As New DataTable("WorkOrderListView")
                 If list.ActionKey = Unique.CAIRS.Common.Actions.WorkOrderMain.ListReportSummary Then
                     t.Columns.Add("UCASE_tblworkorder_Report_CircuitId", GetType(String))
                     t.Columns.Add("Total_Records", GetType(Integer))
-                    t.Rows.Add("CKT-1", 2)
+                    ' Orders with no circuit, as a database's first orders (the summary's totals row sums its first column).
+                    t.Rows.Add("", 2)
                 Else
                     t.Columns.Add("GUID", GetType(Guid))
                     t.Columns.Add("Order_Number", GetType(String))
@@ -102,6 +118,34 @@ Public Class GridChildRowsMenuTests
         Finally
             CAIRS.DisplayMessage.SuppressMessages = False
             RemoveHandler CAIRS.DisplayMessage.MessageBoxShown, record
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderDoubleClickedBelowTheSummaryRowIsOpenedWithItsGuid()
+        CAIRS.DisplayMessage.SuppressMessages = True
+        Try
+            Using form As New ReportMenu()
+                form.Show()
+                form.LoadAsTheMenuDoes()
+                System.Windows.Forms.Application.DoEvents()
+                Dim summaryRow As UltraGridRow = form.GetUltraGrid().Rows(0)
+                summaryRow.Expanded = True
+                Dim trouble As UltraGridRow = summaryRow.ChildBands(0).Rows(1)
+
+                ' The user's double click on the order's first cell (in the rows shown beneath the summary row): the row is pressed, made active and selected, then double-clicked.
+                Dim view = DirectCast(trouble.GetType().GetProperty("View", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(trouble), System.Windows.Forms.DataGridView)
+                Dim column As Integer = view.Columns.Cast(Of System.Windows.Forms.DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).First().Index
+                GetType(System.Windows.Forms.DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(view, {New System.Windows.Forms.DataGridViewCellMouseEventArgs(column, 1, 1, 1, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 1, 1, 0))})
+                view.Focus()
+                view.CurrentCell = view.Rows(1).Cells(column)
+                view.Rows(1).Selected = True
+                GetType(System.Windows.Forms.DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(view, {New System.Windows.Forms.DataGridViewCellEventArgs(column, 1)})
+
+                Assert.Equal({DirectCast(trouble.Cells("GUID").Value, Guid)}, form.Opened)
+            End Using
+        Finally
+            CAIRS.DisplayMessage.SuppressMessages = False
         End Try
     End Sub
 

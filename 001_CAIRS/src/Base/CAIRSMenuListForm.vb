@@ -424,17 +424,26 @@ Public Class CAIRSMenuListForm
         End Get
     End Property
 
-    ''' <summary>The name of the field with the record's key: the table's key column (a GUID one for GUID keys), else the list's GUID column, else its first GUID column.</summary>
+    ''' <summary>The name of the field with the record's key: the key field of the list's table (KeyFieldNameOf).</summary>
     Protected Overridable ReadOnly Property PrimaryKeyFieldName As String
         Get
-            Dim table As DataTable = ListPrimaryDataTable
-            If table Is Nothing Then Return String.Empty
-            If table.PrimaryKey.Length = 1 AndAlso (Not PrimaryKeyIsGuid OrElse table.PrimaryKey(0).DataType Is GetType(Guid)) Then Return table.PrimaryKey(0).ColumnName
-            If table.Columns.Contains("GUID") Then Return "GUID"
-            Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))
-            Return If(col Is Nothing, String.Empty, col.ColumnName)
+            Return KeyFieldNameOf(ListPrimaryDataTable)
         End Get
     End Property
+
+    ''' <summary>The key field of a table of the list: its key column (a GUID one for GUID keys), else its GUID column, else its first GUID column.</summary>
+    Protected Function KeyFieldNameOf(ByVal table As DataTable) As String
+        If table Is Nothing Then Return String.Empty
+        If table.PrimaryKey.Length = 1 AndAlso (Not PrimaryKeyIsGuid OrElse table.PrimaryKey(0).DataType Is GetType(Guid)) Then Return table.PrimaryKey(0).ColumnName
+        If table.Columns.Contains("GUID") Then Return "GUID"
+        Dim col As DataColumn = table.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Guid))
+        Return If(col Is Nothing, String.Empty, col.ColumnName)
+    End Function
+
+    ''' <summary>The field with the key of a row's record: PrimaryKeyFieldName (a tree form keys a child band's row by its band's table).</summary>
+    Protected Overridable Function KeyFieldNameInRow(ByVal row As UltraGridRow) As String
+        Return PrimaryKeyFieldName
+    End Function
 
     ''' <summary>Whether the record's key is a GUID.</summary>
     Protected Overridable ReadOnly Property PrimaryKeyIsGuid As Boolean
@@ -445,8 +454,9 @@ Public Class CAIRSMenuListForm
 
     ''' <summary>The key of the record in a row (Guid.Empty when the row has none).</summary>
     Protected Function SelectedGuidInRow(ByVal row As UltraGridRow) As Guid
-        If row Is Nothing OrElse PrimaryKeyFieldName = String.Empty OrElse Not row.Band.Columns.Exists(PrimaryKeyFieldName) Then Return Guid.Empty
-        Return Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(PrimaryKeyFieldName).Value)
+        Dim keyField As String = If(row Is Nothing, String.Empty, KeyFieldNameInRow(row))
+        If keyField = String.Empty OrElse Not row.Band.Columns.Exists(keyField) Then Return Guid.Empty
+        Return Unique.Utilities.GuidHelper.ObjectToGuid(row.Cells(keyField).Value)
     End Function
 
     ''' <summary>The key of the n-th selected row (Guid.Empty when there is no such row).</summary>
@@ -462,9 +472,10 @@ Public Class CAIRSMenuListForm
 
     ''' <summary>The key of the record in a row: its GUID for GUID keys, else the key field's value (Nothing when the row has none).</summary>
     Public Overridable Function SelectedPrimaryKeyValueInRow(ByVal row As UltraGridRow) As Object
-        If row Is Nothing OrElse PrimaryKeyFieldName = String.Empty OrElse Not row.Band.Columns.Exists(PrimaryKeyFieldName) Then Return Nothing
+        Dim keyField As String = If(row Is Nothing, String.Empty, KeyFieldNameInRow(row))
+        If keyField = String.Empty OrElse Not row.Band.Columns.Exists(keyField) Then Return Nothing
         If PrimaryKeyIsGuid Then Return SelectedGuidInRow(row)
-        Return row.Cells(PrimaryKeyFieldName).Value
+        Return row.Cells(keyField).Value
     End Function
 
     ''' <summary>The edit window of this list's records; it reloads the list after a save.</summary>
@@ -503,10 +514,11 @@ Public Class CAIRSMenuListForm
         If frm IsNot Nothing Then frm.ShowForm(recordGuid)
     End Sub
 
+    ''' <summary>A double-clicked row (the selected one) opens as the menu's open does: EditSelectedRecord, which a menu may override.</summary>
     Private Sub grdPickList_DoubleClickRow(ByVal sender As Object, ByVal e As DoubleClickRowEventArgs) Handles grdPickList.DoubleClickRow
-        If e.Row Is Nothing OrElse MenuListHelper.KeyOf(m_Settings.ActionItems.SelectRecord) = String.Empty Then Exit Sub
+        If e.Row Is Nothing Then Exit Sub
         Try
-            EditSelectedRecord_CreateAndShowEditForm(e.Row)
+            EditSelectedRecord()
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex)
         End Try

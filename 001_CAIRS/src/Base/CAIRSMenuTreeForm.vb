@@ -290,6 +290,13 @@ Public Class CAIRSMenuTreeForm
         End Get
     End Property
 
+    ''' <summary>A row of a child band that lacks the list's key field (a summary's detail rows) is keyed by its band's table, as the tree knows its band.</summary>
+    Protected Overrides Function KeyFieldNameInRow(ByVal row As UltraGridRow) As String
+        Dim band As ZenleMexBand = If(m_treeGlobalReport, m_treeController)?.RowManagerForGridRow(row)?.RelatedBand
+        If band Is Nothing OrElse row.Band.Columns.Exists(PrimaryKeyFieldName) Then Return PrimaryKeyFieldName
+        Return KeyFieldNameOf(band.PrimaryDataTable)
+    End Function
+
     ''' <summary>Opens the row's record: by its GUID, else by its key value under PrimaryKeyRelatedModelStateKey.</summary>
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(ByVal row As UltraGridRow)
         If PrimaryKeyIsGuid Then
