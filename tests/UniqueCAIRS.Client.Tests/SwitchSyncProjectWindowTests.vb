@@ -90,8 +90,12 @@ Public Class SwitchSyncProjectWindowTests
             amc.TheGrid.Rows(0).Cells("ScriptGUID").Value = Guid.Empty
             amc.CurrentFieldValue("ProjectName") = "Sync72 renamed"
 
-            ' The save is sent to an action that does not exist: what matters is the record as the save sends it.
+            ' The save is sent to an action that does not exist: what matters is the record as the save sends it. The facade
+            ' turns the configuration to the machine's under Mono (its SOAP client): the process keeps its own for the other tests.
+            Dim configSystem As FieldInfo = GetType(System.Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic)
+            Dim ownConfiguration As Object = configSystem.GetValue(Nothing)
             Assert.ThrowsAny(Of Exception)(Function() amc.Save("NoSuchAction.UPDATE", False, True))
+            configSystem.SetValue(Nothing, ownConfiguration)
 
             Assert.Equal(DBNull.Value, record.Tables(0).Rows(0)("ScriptGUID"))
         End Using
