@@ -269,12 +269,12 @@ Partial Public Class FrmConfSetDetailsNew
             If buttonRow.RowState = DataRowState.Deleted Then Continue For
             Dim btnNum As Integer = CInt(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Number)))
             Dim btnType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType)
-            ' The Appearance column holds NumberAppearanceManager's texts (0 on a new button). A
-            ' button's values are read on its own channel, which the button lookups match.
-            Dim appp As Integer = CInt(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Button_Channel)))
+            ' Only appearance 0 is used, so secondary appearances of the same button never add a
+            ' number twice. The Appearance column holds NumberAppearanceManager's texts (0 on a new button).
+            Dim appp As Integer = If(buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Appearance)).ToString = NumberAppearanceManager.SecondaryAppearance, 1, 0)
 
-            'Skip if secondary appearance, so a number on two buttons of the set is offered once.
-            If buttonRow.Item(buttonSchema.Fn(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.Appearance)).ToString = NumberAppearanceManager.SecondaryAppearance Then Continue For
+            'Skip if secondary appearance greater than 0.
+            If appp > 0 Then Continue For
 
             ' A Blank value of 0 means the button is not marked blank, and only those buttons are
             ' offered as numbers. ButtonNumber is narrowed to Byte below, so the button number
