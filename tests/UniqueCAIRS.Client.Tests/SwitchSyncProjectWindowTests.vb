@@ -8,6 +8,15 @@ Public Class SwitchSyncProjectWindowTests
 
     Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
+    ''' <summary>
+    ''' Under Mono, which has no PresentationCore, the window's ShowForm (ListMenuReportsIfAvailable) leaves the WPF report
+    ''' menu model failed to load, and a menu form whose base class is loaded after that fails with it (the base class holds
+    ''' that model): the menu forms' base class is loaded first, as the program opens its menus before any record window.
+    ''' </summary>
+    Public Sub New()
+        System.Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(CAIRS.CAIRSMenuForm).TypeHandle)
+    End Sub
+
     ''' <summary>A saved project as SwitchSyncProject.SELECT gives it (the columns the window reads).</summary>
     Private Shared Function Project(action As Unique.DTO.Table.SwitchSyncProject.SwitchSyncAction) As DataSet
         Dim ds As New DataSet
