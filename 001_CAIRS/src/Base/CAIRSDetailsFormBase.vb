@@ -45,6 +45,20 @@ Partial Public Class CAIRSDetailsFormBase
         MyBase.OnClosed(e)
     End Sub
 
+    ''' <summary>
+    ''' A maximized MDI child that is also docked Fill (windows dock their details again once shown) takes its dock's bounds:
+    ''' Mono's MDI window manager puts a maximized child a border width outside the MDI client and the dock puts it on the
+    ''' client, and each set the other's bounds for ever.
+    ''' </summary>
+    Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+        If Me.IsMdiChild AndAlso Me.Dock = DockStyle.Fill AndAlso Me.WindowState = FormWindowState.Maximized Then
+            Dim fill As Rectangle = Me.Parent.DisplayRectangle
+            MyBase.SetBoundsCore(fill.X, fill.Y, fill.Width, fill.Height, specified)
+        Else
+            MyBase.SetBoundsCore(x, y, width, height, specified)
+        End If
+    End Sub
+
     Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
         If m_formClosedRaised Then
             m_formClosedRaised = False
