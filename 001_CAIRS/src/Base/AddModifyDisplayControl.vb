@@ -671,6 +671,40 @@ Partial Public Class AddModifyDisplayControl
 
     Private Sub m_grid_BeforeCellListDropDown(ByVal sender As Object, ByVal e As CancelableCellEventArgs) Handles m_grid.BeforeCellListDropDown
         RaiseEvent GridBeforeCellListDropDown(Me, e)
+        If Not e.Cancel Then LoadListAsItDropsDown(e.Cell)
+    End Sub
+
+    ''' <summary>
+    ''' Loads a field's list as it drops down, as the list grids do (UniqueGridTreeController's LoadDropdown): unless the
+    ''' record brought it filled (ColumnDropdownIsPreloaded) or it is a custom list, DropDownList.LIST with the field, its
+    ''' schema and the record's filter fields fills the record's drop-down table and the list; a list with no filter is then
+    ''' marked preloaded (a filtered one is loaded again, as the record's values may have changed).
+    ''' </summary>
+    Private Sub LoadListAsItDropsDown(ByVal cell As UltraGridCell)
+        Dim dc As DataColumn = If(DisplayTable IsNot Nothing AndAlso DisplayTable.Columns.Contains(cell.Column.Key), DisplayTable.Columns(cell.Column.Key), Nothing)
+        If dc Is Nothing OrElse Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(dc) Then Exit Sub
+        Dim schemaName As String = Unique.CAIRS.Common.Display.Properties.SourceTable(dc)
+        If schemaName = String.Empty Then schemaName = dc.Table.TableName
+        Dim schema As Unique.Utilities.IClsDataDefinition = Unique.CAIRS.Common.Schema.Utility.GetDataDefinition(schemaName)
+        Dim dbField As Unique.Utilities.DBField = If(schema Is Nothing, Nothing, schema.DataFields(dc.ColumnName))
+        If dbField Is Nothing OrElse (dbField.DropdownManager IsNot Nothing AndAlso dbField.CustomDropDown) Then Exit Sub
+        Dim ms As New Unique.Utilities.ModelState("DropDownList.LIST")
+        ms.HashTable("Field_Name") = dc.ColumnName
+        ms.HashTable("SchemaName") = schemaName
+        Dim filter As Unique.Utilities.DBField.SchemaRelationshipFilter = dbField.SchemaRelateFilter
+        If filter IsNot Nothing AndAlso filter.TypeOfFilter <> Unique.Utilities.DBField.SchemaRelationshipFilter.FilterType.Custom_Use_Only Then
+            For Each field As Unique.Utilities.DBField.FilterField In filter.FilterFields
+                Dim name As String = If(field.EditFieldName.Contains("."), field.EditFieldName.Split("."c)(1), field.EditFieldName)
+                If dc.Table.Columns.Contains(name) Then ms.HashTable(name) = PrimaryDataRow(name)
+            Next
+        End If
+        If Not WinController.TransferControl(ms, FindForm()) Then Exit Sub
+        Dim dds As DataTable = TryCast(ms.HashTable("DropDownSet"), DataTable)
+        If dds Is Nothing Then Exit Sub
+        If m_displayData.Tables.Contains(dds.TableName) Then m_displayData.Tables(dds.TableName).Rows.Clear()
+        m_displayData.Merge(dds, False, MissingSchemaAction.Add)
+        cell.Column.ValueList = Displays.BuildDropdownFromDataTable(m_displayData.Tables(dds.TableName), TryCast(cell.Column.ValueList, ValueList))
+        If filter Is Nothing Then Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(dc) = True
     End Sub
 
     Private Sub m_grid_BeforeCellActivate(ByVal sender As Object, ByVal e As CancelableCellEventArgs) Handles m_grid.BeforeCellActivate
