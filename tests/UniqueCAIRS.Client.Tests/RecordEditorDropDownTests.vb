@@ -16,6 +16,8 @@ Public Class RecordEditorDropDownTests
         Dim site As DataTable = ds.Tables.Add("Site")
         site.PrimaryKey = {site.Columns.Add("GUID", GetType(Guid))}
         site.Columns.Add("ParentGUID", GetType(Guid)).Caption = "Parent Site"
+        ' The site list comes filled: the data layer marks it preloaded (DropDowns.BuildSiteDropdown), so it is not loaded again as it drops down.
+        Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(site.Columns("ParentGUID")) = True
         site.Columns.Add("Site", GetType(String))
         Dim parents As DataTable = ds.Tables.Add("DropDown_ParentGUID")
         parents.Columns.Add("ValueKEY", GetType(Guid))
