@@ -676,13 +676,14 @@ Partial Public Class AddModifyDisplayControl
 
     ''' <summary>
     ''' Loads a field's list as it drops down, as the list grids do (UniqueGridTreeController's LoadDropdown): unless the
-    ''' record brought it filled (ColumnDropdownIsPreloaded) or it is a custom list, DropDownList.LIST with the field, its
-    ''' schema and the record's filter fields fills the record's drop-down table and the list; a list with no filter is then
-    ''' marked preloaded (a filtered one is loaded again, as the record's values may have changed).
+    ''' record brought it filled (ColumnDropdownIsPreloaded), it is a custom list or DontRetrieveDropDown names it,
+    ''' DropDownList.LIST with the field, its schema and the record's filter fields fills the record's drop-down table and
+    ''' the list; a list with no filter is then marked preloaded (a filtered one is loaded again, as the record's values may
+    ''' have changed).
     ''' </summary>
     Private Sub LoadListAsItDropsDown(ByVal cell As UltraGridCell)
         Dim dc As DataColumn = If(DisplayTable IsNot Nothing AndAlso DisplayTable.Columns.Contains(cell.Column.Key), DisplayTable.Columns(cell.Column.Key), Nothing)
-        If dc Is Nothing OrElse Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(dc) Then Exit Sub
+        If dc Is Nothing OrElse Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(dc) OrElse (DontRetrieveDropDown IsNot Nothing AndAlso DontRetrieveDropDown.Contains(dc.ColumnName)) Then Exit Sub
         Dim schemaName As String = Unique.CAIRS.Common.Display.Properties.SourceTable(dc)
         If schemaName = String.Empty Then schemaName = dc.Table.TableName
         Dim schema As Unique.Utilities.IClsDataDefinition = Unique.CAIRS.Common.Schema.Utility.GetDataDefinition(schemaName)
