@@ -15,7 +15,7 @@ Public Class RecordEditorListLoadTests
 
     ''' <summary>
     ''' A new switch sync project as SwitchSyncProject.INSERT.BEGIN gives it: its Switch Name's list is left unfilled
-    ''' (DropDown_SwitchGUID with no rows). The user enters the cell: the list drops down with the switches.
+    ''' (DropDown_SwitchGUID with no rows). The user enters the cell: the list drops down with the switches, and one is picked.
     ''' </summary>
     <Fact>
     Public Sub ANewProjectsSwitchListIsLoadedAsItDropsDown()
@@ -70,6 +70,10 @@ Public Class RecordEditorListLoadTests
                 Dim open = DirectCast(GetType(Infragistics.Win.DropDownManager).GetField("open", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), System.Collections.IDictionary)
                 Dim list As ListBox = open.Values.Cast(Of Object).Select(Function(e) e.GetType().GetField("Content").GetValue(e)).OfType(Of ListBox).Single
                 Assert.Equal({"Switch75"}, list.Items.Cast(Of String))
+                ' The user picks it and presses Enter.
+                list.SelectedIndex = 0
+                GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {New KeyEventArgs(Keys.Enter)})
+                Assert.Equal(switch, amc.CurrentFieldValue("SwitchGUID"))
             End Using
         Finally
             configSystem.SetValue(Nothing, ownConfiguration)
