@@ -134,18 +134,14 @@ Public Class FrmDSNListMain
     End Sub
 
     ''' <summary>
-    ''' A new grid row gets False for region and state and True for country, the same country
+    ''' A new grid row gets True for Publish Listing, the same
     ''' default that FrmDSNMain sets on new records.
     ''' </summary>
     Private Sub m_treeDetails_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeDetails.AfterRowAdded
-        Dim fnRegionId As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.RegionGUID)
-        Dim fnStateProvinceID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.StateGUID)
-        Dim fnCountryID As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.CountryGUID)
+        Dim fnPublishListing As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.Publish_Listing)
 
 
-        e.rowManagerForNewRow.UpdateFieldIfFound(fnRegionId, False)
-        e.rowManagerForNewRow.UpdateFieldIfFound(fnStateProvinceID, False)
-        e.rowManagerForNewRow.UpdateFieldIfFound(fnCountryID, True)
+        e.rowManagerForNewRow.UpdateFieldIfFound(fnPublishListing, True)
 
 
     End Sub
