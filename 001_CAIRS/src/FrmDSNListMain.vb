@@ -134,13 +134,17 @@ Public Class FrmDSNListMain
     End Sub
 
     ''' <summary>
-    ''' A new grid row gets True for Publish Listing, the same
-    ''' default that FrmDSNMain sets on new records.
+    ''' A new grid row gets False for Is 4 Wire and Protected Record and True for Publish Listing, the
+    ''' listing's three required Booleans; Publish Listing is the default that FrmDSNMain sets on new records.
     ''' </summary>
     Private Sub m_treeDetails_AfterRowAdded(sender As Object, e As UniqueGridTreeController.AfterRowAddedEventArgs) Handles m_treeDetails.AfterRowAdded
+        Dim fnIs4Wire As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.Is_4_Wire)
+        Dim fnProtectedRecord As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.Protected_Record)
         Dim fnPublishListing As String = m_action.DisplayInsertUpdate.SchemaRef.Fn(Unique.CAIRS.Common.Schema.OperatorDSN.Fields.Publish_Listing)
 
 
+        e.rowManagerForNewRow.UpdateFieldIfFound(fnIs4Wire, False)
+        e.rowManagerForNewRow.UpdateFieldIfFound(fnProtectedRecord, False)
         e.rowManagerForNewRow.UpdateFieldIfFound(fnPublishListing, True)
 
 

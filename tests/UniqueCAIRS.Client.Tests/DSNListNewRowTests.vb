@@ -19,7 +19,7 @@ Public Class DSNListNewRowTests
     End Sub
 
     <Fact>
-    Public Sub ARowAddedInTheListIsPublishedAndItsCountryStaysEmpty()
+    Public Sub ARowAddedInTheListGetsTheListingsRequiredBooleansAndItsCountryStaysEmpty()
         Using list As New CAIRS.FrmDSNListMain(Nothing), f As New Form, grid As New UltraGrid
             f.Controls.Add(grid)
             f.Show()
@@ -31,6 +31,8 @@ Public Class DSNListNewRowTests
             grid.DisplayLayout.Bands(0).AddNew()
 
             Dim row As DataRow = tree.PrimaryBand.PendingAddRow.RelatedDataRow
+            Assert.Equal(False, row(OperatorDSN.Fields.Is_4_Wire.ToString))
+            Assert.Equal(False, row(OperatorDSN.Fields.Protected_Record.ToString))
             Assert.Equal(True, row(OperatorDSN.Fields.Publish_Listing.ToString))
             Assert.Equal(DBNull.Value, row(OperatorDSN.Fields.CountryGUID.ToString))
         End Using
