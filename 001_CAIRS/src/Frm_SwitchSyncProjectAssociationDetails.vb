@@ -8,8 +8,8 @@ Imports Unique.CAIRS.Common.Schema
 ''' drop-downs for the project's switch); a field the user fills is one association. The
 ''' project's associations are read with SwitchSyncFieldAssociation.SELECT and written with
 ''' SwitchSyncFieldAssociation.INSERT, which replaces all rows of the project.
-''' SavedAssocations holds them as rows of DisplayName (the field) and Value (its value); the
-''' main form exports them to a file and imports them back.
+''' SavedAssocations holds them as rows of InternalTableName and InternalColumnName (the field)
+''' and DefaultValue (its value); the main form exports them to a file and imports them back.
 ''' </summary>
 Public Class Frm_SwitchSyncProjectAssociationDetails
     Inherits FrmGenericEditDetails
@@ -76,7 +76,7 @@ Public Class Frm_SwitchSyncProjectAssociationDetails
     End Function
 
     ''' <summary>
-    ''' The project's associations: one row per associated field (DisplayName, Value). Nothing
+    ''' The project's associations: one row per associated field (InternalColumnName, DefaultValue). Nothing
     ''' when the project has none. Setting it (an import) shows the rows' values in the record
     ''' and marks the form changed.
     ''' </summary>
@@ -97,9 +97,9 @@ Public Class Frm_SwitchSyncProjectAssociationDetails
         Dim record As DataTable = DataSetInModel.Tables(0)
         For Each row As DataRow In m_savedAssociations.Rows
             If row.RowState = DataRowState.Deleted Then Continue For
-            Dim fieldName As String = StringManip.ObjectToCStr(row(SwitchSyncFieldAssociation.Fields.DisplayName.ToString))
+            Dim fieldName As String = StringManip.ObjectToCStr(row(SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString))
             If fieldName = String.Empty OrElse Not record.Columns.Contains(fieldName) Then Continue For
-            amcDetails.CurrentFieldValue(fieldName, False) = row(SwitchSyncFieldAssociation.Fields.Value.ToString)
+            amcDetails.CurrentFieldValue(fieldName, False) = row(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
         Next
     End Sub
 
@@ -112,33 +112,33 @@ Public Class Frm_SwitchSyncProjectAssociationDetails
         Dim projGuid As Guid = ProjectGuid
         If m_savedAssociations Is Nothing Then m_savedAssociations = NewAssociationTable()
         Dim table As DataTable = m_savedAssociations
-        For Each name As String In {SwitchSyncFieldAssociation.Fields.GUID.ToString, SwitchSyncFieldAssociation.Fields.SyncProjectGUID.ToString,
-                                    SwitchSyncFieldAssociation.Fields.SwitchSyncGUID.ToString, SwitchSyncFieldAssociation.Fields.DisplayName.ToString,
-                                    SwitchSyncFieldAssociation.Fields.Value.ToString}
-            If Not table.Columns.Contains(name) Then table.Columns.Add(name, If(name = SwitchSyncFieldAssociation.Fields.DisplayName.ToString OrElse name = SwitchSyncFieldAssociation.Fields.Value.ToString, GetType(String), GetType(Guid)))
+        For Each name As String In {SwitchSyncFieldAssociation.Fields.GUID.ToString, SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID.ToString,
+                                    SwitchSyncFieldAssociation.Fields.InternalTableName.ToString, SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString,
+                                    SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString, SwitchSyncFieldAssociation.Fields.DefaultValue.ToString}
+            If Not table.Columns.Contains(name) Then table.Columns.Add(name, If(name.EndsWith("GUID"), GetType(Guid), GetType(String)))
         Next
         For Each col As DataColumn In DataSetInModel.Tables(0).Columns
             Dim value As Object = amcDetails.CurrentFieldValue(col.ColumnName)
-            Dim found As DataRow() = table.Select(SwitchSyncFieldAssociation.Fields.DisplayName.ToString & "='" & col.ColumnName.Replace("'", "''") & "'")
+            Dim found As DataRow() = table.Select(SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & col.ColumnName.Replace("'", "''") & "'")
             Dim hasValue As Boolean = value IsNot Nothing AndAlso value IsNot DBNull.Value AndAlso Not (TypeOf value Is Guid AndAlso CType(value, Guid) = Guid.Empty) AndAlso value.ToString <> String.Empty
             If found.Length > 0 Then
                 If hasValue Then
-                    found(0)(SwitchSyncFieldAssociation.Fields.Value.ToString) = value.ToString
+                    found(0)(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) = value.ToString
                 Else
-                    found(0)(SwitchSyncFieldAssociation.Fields.Value.ToString) = DBNull.Value
+                    found(0)(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) = DBNull.Value
                 End If
             ElseIf hasValue AndAlso Not col.ReadOnly AndAlso col.DataType IsNot GetType(Byte()) Then
                 Dim row As DataRow = table.NewRow
                 row(SwitchSyncFieldAssociation.Fields.GUID.ToString) = Guid.NewGuid
-                row(SwitchSyncFieldAssociation.Fields.DisplayName.ToString) = col.ColumnName
-                row(SwitchSyncFieldAssociation.Fields.Value.ToString) = value.ToString
+                row(SwitchSyncFieldAssociation.Fields.InternalTableName.ToString) = DataSetInModel.Tables(0).TableName
+                row(SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString) = col.ColumnName
+                row(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) = value.ToString
                 table.Rows.Add(row)
             End If
         Next
         For Each row As DataRow In table.Rows
             If row.RowState = DataRowState.Deleted Then Continue For
-            row(SwitchSyncFieldAssociation.Fields.SyncProjectGUID.ToString) = projGuid
-            row(SwitchSyncFieldAssociation.Fields.SwitchSyncGUID.ToString) = projGuid
+            row(SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID.ToString) = projGuid
         Next
     End Sub
 

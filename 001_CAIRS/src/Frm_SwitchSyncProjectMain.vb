@@ -328,12 +328,12 @@ Partial Public Class Frm_SwitchSyncProjectMain
 
         Dim guidStr As Object = CType(Me.FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString())
         For x As Integer = 0 To loadedData.Rows.Count - 1
-            If Not loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.Value.ToString()) Is DBNull.Value Then
-                Dim selectedDisplayName As String = loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.DisplayName.ToString).ToString
+            If Not loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString()) Is DBNull.Value Then
+                Dim selectedDisplayName As String = loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString).ToString
                 Dim displayName As String = Displays.DropDownTableName(selectedDisplayName)
                 Dim idToSet As Guid = Guid.Empty
                 Try
-                    idToSet = New Guid(loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.Value.ToString()).ToString())
+                    idToSet = New Guid(loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString()).ToString())
                 Catch ex As FormatException
                     'GNB-1698 Allowing port with a missing Device Name to be Imported Works Around a bug that causes this condition.  This has been fixed in a different update so this has not been fixed here
                 End Try
@@ -342,12 +342,12 @@ Partial Public Class Frm_SwitchSyncProjectMain
                  m_Frm_SwitchSyncProjectAssociationDetails.DataSetInModel.Tables(displayName).Select("ValueKEY" & "='" & idToSet.ToString() & "'").Length > 0 Then
                         'Do nothing                    
                     Else
-                        loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.Value.ToString()) = DBNull.Value
+                        loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.DefaultValue.ToString()) = DBNull.Value
                     End If
                 End If
             End If
             loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.GUID.ToString()) = Guid.NewGuid()
-            loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.SwitchSyncGUID.ToString()) = guidStr
+            loadedData.Rows(x)(SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID.ToString()) = guidStr
             loadedData.Rows(x).AcceptChanges()
             loadedData.Rows(x).SetAdded()
         Next

@@ -15,9 +15,9 @@ Public Class SwitchSyncRecurrenceMain
 
     Private Shared Function Settings() As DAOBaseHelper
         Dim daoSettings As New DAOBaseHelper(New Common.Actions.SwitchSyncRecurrenceMain, "SwitchSyncRecurrenceMain")
-        daoSettings.PrimarySortField = Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceType.ToString
+        daoSettings.PrimarySortField = Schema.SwitchSyncRecurrenceMain.Fields.RecurrencePattern.ToString
         daoSettings.SourceSchema = New Schema.SwitchSyncRecurrenceMain
-        daoSettings.PrimaryKeyName = Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceMainRecGuid.ToString
+        daoSettings.PrimaryKeyName = Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID.ToString
         daoSettings.Displays.InsertUpdate = "SwitchSyncRecurrenceMain.InsertUpdate"
         daoSettings.Displays.List = "SwitchSyncRecurrenceMain.List"
         Return daoSettings
@@ -41,7 +41,7 @@ Public Class SwitchSyncRecurrenceMain
 
             Dim recurrencerecguid As System.Guid = New Guid
             Dim recurrenceTableSchema As New Schema.SwitchSyncRecurrenceMain
-            recurrencerecguid = CType(dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceMainRecGuid)), Guid)
+            recurrencerecguid = CType(dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID)), Guid)
 
             Dim DAO As New DAOHelper
             Dim conn As DbConnection = DAO.DB.CreateConnection
@@ -49,7 +49,7 @@ Public Class SwitchSyncRecurrenceMain
             cmm.AddRawSQLText("DELETE FROM ")
             cmm.AddRawSQLText(recurrenceTableSchema.TableName)
             cmm.AddRawSQLText(" WHERE ")
-            cmm.AddSQLExpression(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceMainRecGuid.ToString, "=", recurrencerecguid, DbType.Guid)
+            cmm.AddSQLExpression(Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID.ToString, "=", recurrencerecguid, DbType.Guid)
             DAO.DB.ExecuteNonQuery(cmm.BuildDbCommand())
 
             Dim cmmRec As New DAOHelper.DAOCommandBuilder(DAO)
@@ -68,7 +68,7 @@ Public Class SwitchSyncRecurrenceMain
             DAO.DB.ExecuteNonQuery(cmmRec.BuildDbCommand())
 
 
-            Dim rectype As String = dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceType))
+            Dim rectype As String = dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.RecurrencePattern))
             If rectype = "Daily" Then
                 Dim cmmDaily As New DAOHelper.DAOCommandBuilder(DAO)
                 Dim dailyTableSchema As New Schema.SwitchSyncDaily
@@ -147,18 +147,18 @@ Public Class SwitchSyncRecurrenceMain
 
         Dim ds As New DataSet
         Dim recurrenceRecGuid As New Guid
-        recurrenceRecGuid = CType(p_modelState.HashTable(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceMainRecGuid.ToString), Guid)
+        recurrenceRecGuid = CType(p_modelState.HashTable("GUID"), Guid)
 
         Dim cmmRecurrenceMain As New DAOHelper.DAOCommandBuilder(DAO)
         Dim recurrenceTableSchema As New Schema.SwitchSyncRecurrenceMain
         cmmRecurrenceMain.AddRawSQLText("SELECT * FROM " & recurrenceTableSchema.TableName & " WHERE ")
-        cmmRecurrenceMain.AddSQLExpression(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceMainRecGuid), "=", recurrenceRecGuid, DbType.Guid)
+        cmmRecurrenceMain.AddSQLExpression(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID), "=", recurrenceRecGuid, DbType.Guid)
         ds.Tables.Add(DAO.FillDataTable(cmmRecurrenceMain.BuildDbCommand, recurrenceTableSchema.TableName, False, False))
         Dim recurrenceId As New Guid
         If ds.Tables(recurrenceTableSchema.TableName).Rows.Count = 0 Then
             recurrenceId = Guid.Empty
         Else
-            recurrenceId = CType(ds.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceId)), Guid)
+            recurrenceId = CType(ds.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.GUID)), Guid)
         End If
 
         Dim cmmDaily As New DAOHelper.DAOCommandBuilder(DAO)
@@ -232,7 +232,7 @@ Public Class SwitchSyncRecurrenceMain
             cmm.AddRawSQLText("DELETE FROM ")
             cmm.AddRawSQLText(recurrenceTableSchema.TableName)
             cmm.AddRawSQLText(" WHERE ")
-            cmm.AddSQLExpression(Schema.SwitchSyncRecurrenceMain.Fields.RecurrenceMainRecGuid.ToString, "=", recurrencerecguid, DbType.Guid)
+            cmm.AddSQLExpression(Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID.ToString, "=", recurrencerecguid, DbType.Guid)
             DAO.DB.ExecuteNonQuery(cmm.BuildDbCommand())
         Catch ex As Exception
             p_ModelState.HashTable("ErrorMsg") = "Could not remove existing pattern."

@@ -17,7 +17,7 @@ Public Class SwitchSyncFieldAssociation
 	Private Shared Function Settings() As DAOBaseHelper
 		Dim baseSettings As New DAOBaseHelper(New Unique.CAIRS.Common.Actions.SwitchSyncFieldAssociation, "SwitchSyncFieldAssociation")
 		With baseSettings
-			.PrimarySortField = CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SyncProjectGUID, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString
+			.PrimarySortField = CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString
 			.SourceSchema = New Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation
 			.Displays.InsertUpdate = "SwitchSyncFieldAssociation.InsertUpdate"
 			.Displays.List = "SwitchSyncFieldAssociation.List"
@@ -37,10 +37,10 @@ Public Class SwitchSyncFieldAssociation
 		Try
 
 			' The project is read from the first row only, so every row in the table is
-			' expected to share one SyncProjectGUID. A missing table, an empty table or a
+			' expected to share one SwitchSyncProjectGUID. A missing table, an empty table or a
 			' non-Guid value all end in the exception below.
 			GUID =
-CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables("SwitchSyncFieldAssociation").Rows(0).Item(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SyncProjectGUID, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString()), Guid)
+CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables("SwitchSyncFieldAssociation").Rows(0).Item(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString()), Guid)
 
 		Catch ex As Exception
 			Throw New Exception("SwitchSync Project GUID not found", ex)
@@ -50,7 +50,7 @@ CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables("SwitchSyncFieldA
 		cmdBuilder.AddRawSQLText("DELETE FROM ")
 		cmdBuilder.AddRawSQLText("SwitchSyncFieldAssociation")
 		cmdBuilder.AddRawSQLText(" WHERE ")
-		cmdBuilder.AddSQLExpression(schema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SyncProjectGUID), "=", GUID, DbType.Guid)
+		cmdBuilder.AddSQLExpression(schema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID), "=", GUID, DbType.Guid)
 
 		' The delete has to run before the base insert, or it would also remove the rows just
 		' written.
@@ -80,7 +80,7 @@ CType(CType(p_modelState.HashTable("DataSet"), DataSet).Tables("SwitchSyncFieldA
 		cmdBuilder.AddRawSQLText("SELECT * FROM ")
 		cmdBuilder.AddRawSQLText("SwitchSyncFieldAssociation")
 		cmdBuilder.AddRawSQLText(" WHERE ")
-		cmdBuilder.AddSQLExpression(New Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation().Fn(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SyncProjectGUID), "=", GUID, DbType.Guid)
+		cmdBuilder.AddSQLExpression(New Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation().Fn(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGUID), "=", GUID, DbType.Guid)
 
 
 		Dim ds As New DataSet

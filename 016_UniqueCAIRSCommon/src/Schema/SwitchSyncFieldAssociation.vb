@@ -94,9 +94,6 @@ Namespace Schema
             InternalTableName
             ExternalColumnName
             DefaultValue
-            Value
-            DisplayName
-            SwitchSyncGUID
             DefaultToValue
             DesignElement
             InternalFieldName
@@ -111,7 +108,6 @@ Namespace Schema
             InternalName
             ExternalName
             InternalValue
-            SyncProjectGUID
         End Enum
     End Class
 End Namespace

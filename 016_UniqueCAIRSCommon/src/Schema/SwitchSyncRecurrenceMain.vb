@@ -110,9 +110,6 @@ Partial Public Class SwitchSyncRecurrenceMain
         EndDateType
         EndDateContent
         SwitchSyncRecurrenceMainGUID
-        RecurrenceType
-        RecurrenceMainRecGuid
-        RecurrenceId
         EndDateValue
     End Enum
 End Class
