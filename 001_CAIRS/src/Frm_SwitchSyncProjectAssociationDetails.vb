@@ -158,6 +158,11 @@ Public Class Frm_SwitchSyncProjectAssociationDetails
         If m_savedAssociations Is Nothing Then Return True
         Dim table As DataTable = m_savedAssociations.Copy()
         table.TableName = SwitchSyncFieldAssociation.TblName
+        ' The insert replaces all rows of the project: each row goes as a new one, as Import Settings sends them.
+        table.AcceptChanges()
+        For Each row As DataRow In table.Rows
+            row.SetAdded()
+        Next
         Dim ds As New DataSet
         ds.Tables.Add(table)
         Dim ms As New ModelState(Unique.CAIRS.Common.Actions.SwitchSyncFieldAssociation.Insert)

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Reflection
 Imports System.Windows.Forms
 
@@ -6,50 +5,15 @@ Imports System.Windows.Forms
 <Collection("User settings")>
 Public Class RecordEditorListLoadTests
 
-    Private Shared Sub Execute(connection As String, sql As String)
-        Using c As New SqlConnection(connection)
-            c.Open()
-            Call New SqlCommand(sql, c).ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>
     ''' A new switch sync project as SwitchSyncProject.INSERT.BEGIN gives it: its Switch Name's list is left unfilled
     ''' (DropDown_SwitchGUID with no rows). The user enters the cell: the list drops down with the switches, and one is picked.
     ''' </summary>
     <Fact>
     Public Sub ANewProjectsSwitchListIsLoadedAsItDropsDown()
-        ' The test's database (LocalSqlServer), made afresh as the hunt group test makes it, signed in as an administrator.
-        Dim cs As String = System.Configuration.ConfigurationManager.ConnectionStrings("LocalSqlServer").ConnectionString
-        Dim master As String = New SqlConnectionStringBuilder(cs) With {.InitialCatalog = "master"}.ConnectionString
-        Dim name As String = New SqlConnectionStringBuilder(cs).InitialCatalog
-        SqlConnection.ClearAllPools()
-        Try
-            Execute(master, "DROP DATABASE [" & name & "]")
-        Catch ex As SqlException
-            ' Not left over from an earlier run.
-        End Try
-        Execute(master, "CREATE DATABASE [" & name & "]")
-        Dim tables As New DataSet
-        Unique.CAIRS.Common.Schema.Utility.TableCreationManagement.CreateAllCAIRSTablesInDataset(tables, Nothing, Nothing)
-        For Each table In {"User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath",
-                          "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings", "Switch"}
-            HuntGroupConversionTests.Create(cs, tables, table)
-        Next
-        Dim switch As Guid = Guid.NewGuid
-        Execute(cs, "INSERT INTO Switch (GUID, Switch_Name) VALUES ('" & switch.ToString & "', 'Switch75')")
-        CAIRS.UICore.CoreSettingsManager.Initialize()
-        Dim configSystem As FieldInfo = GetType(System.Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic)
-        Dim ownConfiguration As Object = configSystem.GetValue(Nothing)
-        Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = cs
-        Dim useWebService As Boolean = Unique.Base.Gateway.Settings.UseWebService
-        Unique.Base.Gateway.Settings.UseWebService = False
-        CAIRS.DisplayMessage.SuppressMessages = True
-        CAIRS.WinController.TransferControl(New Unique.Utilities.ModelState("Maintenance.GetAllSystemSettings"), Nothing, False)
-        configSystem.SetValue(Nothing, ownConfiguration)
-        Execute(cs, "UPDATE User_Main SET New_Unauthorized_User = 0, Is_System_Administrator = 1, Disabled = 0")
-        Unique.Utilities.BaseClass.WinMemoryGroup.Instance().Session.RemoveFromCache("PrivilegeSessionKey")
-        Try
+        Using db As New SignedInTestDatabase("Switch")
+            Dim switch As Guid = Guid.NewGuid
+            db.Execute(db.ConnectionString, "INSERT INTO Switch (GUID, Switch_Name) VALUES ('" & switch.ToString & "', 'Switch75')")
             Dim record As New DataSet
             Dim project As DataTable = record.Tables.Add("SwitchSyncProject")
             project.Columns.Add("GUID", GetType(Guid))
@@ -75,14 +39,7 @@ Public Class RecordEditorListLoadTests
                 GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {New KeyEventArgs(Keys.Enter)})
                 Assert.Equal(switch, amc.CurrentFieldValue("SwitchGUID"))
             End Using
-        Finally
-            configSystem.SetValue(Nothing, ownConfiguration)
-            Unique.Utilities.BaseClass.WinMemoryGroup.Instance().Session.RemoveFromCache("PrivilegeSessionKey")
-            CAIRS.DisplayMessage.SuppressMessages = False
-            Unique.Base.Gateway.Settings.UseWebService = useWebService
-            Unique.CoreBase.Root.DAOCore.DAOSettings.OverrideConnectionString = Nothing
-            SqlConnection.ClearAllPools()
-        End Try
+        End Using
     End Sub
 
 End Class
