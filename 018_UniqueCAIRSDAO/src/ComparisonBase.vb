@@ -569,13 +569,13 @@ Partial Public Class SwitchSync
             Select Case curColName
                 Case setMainSchema.Fn(Schema.SetMain.Fields.hii, False)
                     Return False
-                Case crossConnectSchema.Fn(Schema.CrossConnect.Fields.DA_Zxk2Abn2, False)
+                Case crossConnectSchema.Fn(Schema.CrossConnect.Fields.BuildingGUID, False)
                     Return True
-                Case crossConnectSchema.Fn(Schema.CrossConnect.Fields.FL_Zxkw1Abn7, False)
+                Case crossConnectSchema.Fn(Schema.CrossConnect.Fields.Floor, False)
                     Return True
-                Case crossConnectSchema.Fn(Schema.CrossConnect.Fields.Rm_ZPkt1Abn2, False)
+                Case crossConnectSchema.Fn(Schema.CrossConnect.Fields.Room, False)
                     Return True
-                Case crossJackSchema.Fn(Schema.CrossJack.Fields.JN, False)
+                Case crossJackSchema.Fn(Schema.CrossJack.Fields.Jack, False)
                     Return True
                 Case Else
                     If setMainSchema.DBFields.Contains(curColName) Then Return True

@@ -407,8 +407,8 @@ Partial Public Class SwitchSync
                 ElseIf ContainsExpression(externalName) Then
                     groupName = GetValueFromExpression(reportRow, externalName)
                 Else
-                    If association(Schema.SwitchSyncFieldAssociation.Fields.DefaultToValue.ToString) IsNot DBNull.Value Then
-                        Dim val = association(Schema.SwitchSyncFieldAssociation.Fields.DefaultToValue.ToString)
+                    If association(Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) IsNot DBNull.Value Then
+                        Dim val = association(Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
                         reportResultsRow(internalName) = val
                         Return
                     End If
@@ -455,8 +455,8 @@ Partial Public Class SwitchSync
                 ElseIf ContainsExpression(externalName) Then
                     directoryNumber = GetValueFromExpression(reportRow, externalName)
                 Else
-                    If association(Schema.SwitchSyncFieldAssociation.Fields.DefaultToValue.ToString) IsNot DBNull.Value Then
-                        Dim val = association(Schema.SwitchSyncFieldAssociation.Fields.DefaultToValue.ToString)
+                    If association(Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) IsNot DBNull.Value Then
+                        Dim val = association(Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
                         reportResultsRow(internalName) = val
                         Return
                     End If

@@ -197,8 +197,8 @@ Partial Public Class SwitchSync
 				Dim tempData As PrefetchSetData = CType(prefetchData, PrefetchSetData)
 
 				Dim designElement As String = String.Empty
-				If Not association(Common.Schema.SwitchSyncFieldAssociation.Fields.DesignElement.ToString) Is DBNull.Value Then
-					designElement = association(Common.Schema.SwitchSyncFieldAssociation.Fields.DesignElement.ToString).ToString
+				If Not association(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalTableName.ToString) Is DBNull.Value Then
+					designElement = association(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalTableName.ToString).ToString
 				End If
 
 				Dim bFieldIsPartOfDevice As Boolean
@@ -279,15 +279,15 @@ Partial Public Class SwitchSync
 			Try
 				' Only the first CABLING_ID association is used. With none, Guid.Empty is
 				' returned.
-				Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.SetMain.Fields.CABLING_ID.ToString & "'")
+				Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & Common.Schema.SetMain.Fields.CABLING_ID.ToString & "'")
 				If rowSet.Length > 0 Then
 					Dim objectRow As DataRow = rowSet(0)
-					If Not objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString) Is DBNull.Value AndAlso Not String.IsNullOrEmpty(objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString) Then
-						Dim actualAddressToFind = GetValueFromExpression(reportRow, objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString)
+					If Not objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString) Is DBNull.Value AndAlso Not String.IsNullOrEmpty(objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString) Then
+						Dim actualAddressToFind = GetValueFromExpression(reportRow, objectRow(Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString)
 						actualSiteGuid = m_ConfigSetCommands.CmdSelectSiteGUID.LoadGuid(actualAddressToFind)
 					Else
 						'   the site guid is the address administration guid
-						actualSiteGuid = New Guid(rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.CairsDBField.ToString).ToString)
+						actualSiteGuid = New Guid(rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString).ToString)
 					End If
 				End If
 
@@ -303,9 +303,9 @@ Partial Public Class SwitchSync
 				Dim dnField As String = ""
 				' Returns an empty string when no DN association exists, and GetFeatureCategory
 				' then returns 4.
-				Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
+				Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
 				If rowSet.Length > 0 Then
-					dnField = rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString
+					dnField = rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString
 				End If
 				Return dnField
 			Finally
@@ -316,16 +316,16 @@ Partial Public Class SwitchSync
         Private Function InsertValueIntoRow_GetFeatureCategory(associations As DataTable, reportRow As DataRow, dnField As String) As Integer
             SyncArgs.Performance.StartTimer("Build Switch Comparison Table - Update Associated Values - Configured Set - Get feature category")
             Try
-                ' -1 stays when the fallback association has a null CairsDBField.
+                ' -1 stays when the fallback association has a null DefaultValue.
                 Dim portType As Integer = -1
 
                 If Not String.IsNullOrEmpty(dnField) Then
                     If RowIsNumber(reportRow, dnField) Then
                         Dim porttypeField As String = ""
 
-                        Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.SetMain.Fields.PortGUID.ToString & "'")
+                        Dim rowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & Common.Schema.SetMain.Fields.PortGUID.ToString & "'")
                         If rowSet.Length > 0 Then
-                            porttypeField = rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.As400Expression.ToString).ToString
+                            porttypeField = rowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString
                         End If
 
                         If Not reportRow(porttypeField) Is DBNull.Value Then
@@ -336,10 +336,10 @@ Partial Public Class SwitchSync
                             ' pass on unchanged.
                             If portType = 4 Then portType = -2
                         Else
-                            Dim nrowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalFieldName.ToString & "='" & Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
-                            Dim fieldValue As Object = nrowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.CairsDBField.ToString)
+                            Dim nrowSet As DataRow() = associations.Select(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & Common.Schema.DirectoryLine.Fields.DirectoryLineDN.ToString & "'")
+                            Dim fieldValue As Object = nrowSet(0)(Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
                             If Not fieldValue Is DBNull.Value Then
-                                Dim existingPort As Guid = CType(fieldValue, Guid)
+                                Dim existingPort As Guid = New Guid(fieldValue.ToString)
 
                                 portType = PortDetail.GetPortType(existingPort, SyncArgs.SwitchGuid, SwitchType, BaseDaoHelper)
                             End If

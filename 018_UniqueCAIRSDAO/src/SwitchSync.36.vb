@@ -642,13 +642,13 @@ Partial Public Class SwitchSync
                 For Each assocRow As DataRow In Me.Associations.Rows
                     Dim switchFieldName As String =
                             StringManip.ObjectToString(
-                                assocRow(Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchFieldName.ToString))
+                                assocRow(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString))
                     'this should never be the case.. but stops the duplicate guid generation. 
                     If switchFieldName = "GUID" Then Continue For
 
                     Dim switchTableName As String =
                             StringManip.ObjectToString(
-                                assocRow(Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchTableName.ToString))
+                                assocRow(Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString))
 
                     If ReportResults.Columns.Contains(switchFieldName) Then
 
@@ -658,7 +658,7 @@ Partial Public Class SwitchSync
 
                     ElseIf switchTableName = View.ConfiguredSetButtonDetails.SpecialFields.SwitchReportView.ToString() AndAlso
                        ReportResults.Columns.Contains(switchTableName) AndAlso
-                       assocRow.Item(Common.Schema.SwitchSyncFieldAssociation.Fields.ReportViewFieldName.ToString()).ToString =
+                       assocRow.Item(Common.Schema.SwitchSyncFieldAssociation.Fields.InternalTableName.ToString()).ToString =
                        "PrimaryNumberOnSet" Then
                         'work around to handle the special case of the XX port
                         InsertValueIntoRow(sourceDataRow, reportResultsRow, syncData, switchFieldName, switchTableName,

@@ -199,17 +199,17 @@ Partial Public Class SwitchSync
 
 			' There must be an association row whose internal column is DirectoryNumber, or
 			' indexing (0) throws. Only the first match is used.
-			MemberRow = Associations.Select(SyncSchema.SwitchSyncFieldAssociation.Fields.CairsTableColumn.ToString & " = '" & SyncSchema.SwitchHuntGroupMemberHiPath.Fields.DirectoryNumber.ToString & "'")(0)
+			MemberRow = Associations.Select(SyncSchema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & " = '" & SyncSchema.SwitchHuntGroupMemberHiPath.Fields.DirectoryNumber.ToString & "'")(0)
 
 			' When the external column is DBNull, MemberColumn keeps its previous value, which is
 			' Nothing on first use.
-			If Not MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalTableColumn.ToString) Is System.DBNull.Value Then
-				If Me.ContainsExpression(MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalTableColumn.ToString).ToString) Then
+			If Not MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString) Is System.DBNull.Value Then
+				If Me.ContainsExpression(MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString) Then
 					' An empty name tells InsertValueIntoRow to evaluate the association's
 					' expression for every row.
 					MemberColumn = ""
 				Else
-					MemberColumn = MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalTableColumn.ToString).ToString
+					MemberColumn = MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString
 				End If
 			End If
 		End Sub
@@ -264,7 +264,7 @@ Partial Public Class SwitchSync
 				' In Visual Basic a Nothing string equals "", so an unset MemberColumn also takes
 				' the expression path.
 				If MemberColumn = "" Then
-					dnVal = GetValueFromExpression(reportRow, MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalTableColumn.ToString).ToString)
+					dnVal = GetValueFromExpression(reportRow, MemberRow(SyncSchema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString)
 				Else
 					dnVal = reportRow(MemberColumn).ToString
 				End If

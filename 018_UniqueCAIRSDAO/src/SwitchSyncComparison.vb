@@ -272,7 +272,7 @@ Partial Public Class SwitchSync
             cmdBuilder.AddSQLExpression(objSwitchSyncFieldAssociation.Fn(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.SwitchSyncProjectGuid, False), "=", SyncArgs.SyncProjectGuid, DbType.Guid)
             ' Associations with neither a default value nor a field name are excluded, since they
             ' could supply no value.
-            cmdBuilder.AddRawSQLText(" and " & "(" & CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " is not null or " & CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " is not null)")
+            cmdBuilder.AddRawSQLText(" and " & "(" & CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " is not null or " & CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " is not null)")
             Dim dt As DataTable = Nothing
             DataTableLoader.FillTable(dt, BaseDaoHelper, cmdBuilder.BuildDbCommand(True))
             Return dt
@@ -399,20 +399,20 @@ Partial Public Class SwitchSync
             HuntGroups = obj.HuntGroupsBySwitch(SyncArgs.SwitchGuid, SyncArgs.UserPrivileges)
 
             'Lookup the column used to specify the hunt group member's position in the hunt group
-            Dim drHuntGroupPosition As DataRow = Associations.Select(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " = '" & CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.Position, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString & "'")(0)
-            If drHuntGroupPosition(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString) IsNot DBNull.Value Then
-                PositionColumn = drHuntGroupPosition(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString
+            Dim drHuntGroupPosition As DataRow = Associations.Select(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " = '" & CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.Position, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString & "'")(0)
+            If drHuntGroupPosition(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString) IsNot DBNull.Value Then
+                PositionColumn = drHuntGroupPosition(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString
             End If
 
             ' An association row for DirectoryLineGUID must exist for the same reason.
-            ' MemberColumn "" marks the FieldName as an expression, to be evaluated per row rather
+            ' MemberColumn "" marks the ExternalColumnName as an expression, to be evaluated per row rather
             ' than read as a column.
-            Me.MemberRow = Associations.Select(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " = '" & CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString & "'")(0)
-            If MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString) IsNot DBNull.Value Then
-                If Me.ContainsExpression(CType(MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString), String)) Then
+            Me.MemberRow = Associations.Select(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString & " = '" & CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString & "'")(0)
+            If MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString) IsNot DBNull.Value Then
+                If Me.ContainsExpression(CType(MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString), String)) Then
                     Me.MemberColumn = ""
                 Else
-                    Me.MemberColumn = CType(MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString), String)
+                    Me.MemberColumn = CType(MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString), String)
                 End If
             End If
         End Sub
@@ -425,7 +425,7 @@ Partial Public Class SwitchSync
                     syncData.InternalColumnsToCompare.Add(internalName)
                 End If
                 ' The hunt group number always comes through GetValueFromExpression, even when the
-                ' FieldName is a plain column.
+                ' ExternalColumnName is a plain column.
                 Dim huntGroupNumber As String = Me.GetValueFromExpression(reportRow, externalName)
 
                 Dim huntGroupGuid As Guid
@@ -456,7 +456,7 @@ Partial Public Class SwitchSync
                     ' In Visual Basic a Nothing string compares equal to "", so a MemberColumn
                     ' left unset by BeforeBeginCompare also takes the expression path.
                     If Me.MemberColumn = "" Then
-                        directoryNumber = Me.GetValueFromExpression(reportRow, Me.MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString)
+                        directoryNumber = Me.GetValueFromExpression(reportRow, Me.MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString)
                     Else
                         directoryNumber = reportRow(Me.MemberColumn).ToString
                     End If
@@ -498,7 +498,7 @@ Partial Public Class SwitchSync
             ElseIf internalName = CType(Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields.DirectoryLineGUID, Unique.CAIRS.Common.Schema.SwitchHuntGroupMember.Fields).ToString Then
                 Dim strMember As String
                 If Me.MemberColumn = "" Then
-                    strMember = Me.GetValueFromExpression(reportRow, Me.MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.FieldName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString)
+                    strMember = Me.GetValueFromExpression(reportRow, Me.MemberRow(CType(Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName, Unique.CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields).ToString).ToString)
                 Else
                     strMember = reportRow(Me.MemberColumn).ToString
                 End If

@@ -58,7 +58,7 @@ Partial Public Class SwitchSync
                 Dim foundAssociations() As DataRow
 
                 '1. Get set type association
-                foundAssociations = associations.Select(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName.ToString & "='" & _
+                foundAssociations = associations.Select(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & _
                       CAIRS.Common.Schema.SetMain.Fields.DeviceTypeGUID.ToString & "'")
                 If foundAssociations.Length > 0 Then
                     SetType = foundAssociations(0)
@@ -74,14 +74,14 @@ Partial Public Class SwitchSync
                 End If
 
                 '2. Get expansion module name association
-                foundAssociations = associations.Select(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName.ToString & "='" & _
+                foundAssociations = associations.Select(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & _
                       CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.ExpansionModuleName.ToString & "'")
                 If foundAssociations.Length > 0 Then
                     ExpansionModuleName = foundAssociations(0)
                 End If
 
                 '3. Get set type count association
-                foundAssociations = associations.Select(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalName.ToString & "='" & _
+                foundAssociations = associations.Select(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalColumnName.ToString & "='" & _
                      CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.DeviceCountGUID.ToString & "'")
                 If foundAssociations.Length > 0 Then
                     ExpansionModuleGUID = foundAssociations(0)
@@ -89,15 +89,15 @@ Partial Public Class SwitchSync
 
                 'Get the set type from the association and the member ship list get all of the possible set types
                 'Select the matching one using the expansion module
-                If Not SetType(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString) Is DBNull.Value Then
+                If Not SetType(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString) Is DBNull.Value Then
                     ' DeviceTypeGUID is registered for comparison only when the switch
                     ' supplies it.
                     If Not syncData.InternalColumnsToCompare.Contains(CAIRS.Common.Schema.SetMain.Fields.DeviceTypeGUID.ToString) Then
                         syncData.InternalColumnsToCompare.Add(CAIRS.Common.Schema.SetMain.Fields.DeviceTypeGUID.ToString)
                     End If
-                    ' The association's ExternalName holds an expression that is evaluated
+                    ' The association's ExternalColumnName holds an expression that is evaluated
                     ' against the switch report row, not a plain column name.
-                    Dim setTypeName As String = GetValueFromExpression(reportDataRow, SetType(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString).ToString)
+                    Dim setTypeName As String = GetValueFromExpression(reportDataRow, SetType(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString)
 
                     ' The upper-cased set type name is compared with NOSYNC. A match stops the
                     ' whole record from being brought in and writes no status.
@@ -118,28 +118,28 @@ Partial Public Class SwitchSync
                     Dim ExpansionName As String = ""
                     Dim expansionGUID As Guid
                     If Not ExpansionModuleName Is Nothing Then
-                        If Not ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString) Is DBNull.Value Then
-                            ExpansionName = GetValueFromExpression(reportDataRow, ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString).ToString)
+                        If Not ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString) Is DBNull.Value Then
+                            ExpansionName = GetValueFromExpression(reportDataRow, ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString)
                             ' GetExpansionModule returns Guid.Empty when no module with this
                             ' name exists for the switch type.
                             expansionGUID = GetExpansionModule(ExpansionName, switchType)
-                        ElseIf Not ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString) Is DBNull.Value Then
-                            ' The fixed InternalValue is used as the module GUID without any
+                        ElseIf Not ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) Is DBNull.Value Then
+                            ' The fixed DefaultValue is used as the module GUID without any
                             ' lookup.
-                            expansionGUID = ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString)
+                            expansionGUID = New Guid(ExpansionModuleName(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString).ToString)
                         End If
 
                         'Store the expected device count in the status for manual verification
-                        If Not ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString) Is DBNull.Value Then
-                            Dim deviceCount As String = GetValueFromExpression(reportDataRow, ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString).ToString)
+                        If Not ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString) Is DBNull.Value Then
+                            Dim deviceCount As String = GetValueFromExpression(reportDataRow, ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString).ToString)
 
                             If Not String.IsNullOrEmpty(deviceCount) Then
                                 ' Integer.TryParse sets setCount to 0 when the text is not a
                                 ' number, so a non-numeric count searches for count 0.
                                 Integer.TryParse(deviceCount, setCount)
                             End If
-                        ElseIf Not ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString) Is DBNull.Value Then
-                            Integer.TryParse(ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString).ToString, setCount)
+                        ElseIf Not ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) Is DBNull.Value Then
+                            Integer.TryParse(ExpansionModuleGUID(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString).ToString, setCount)
 
                         End If
 
@@ -147,7 +147,7 @@ Partial Public Class SwitchSync
 
                     Dim foundSetType() As DataRow
                     Dim expr As String
-                    ' A module set through the association's fixed InternalValue leaves
+                    ' A module set through the association's fixed DefaultValue leaves
                     ' ExpansionName empty, so it takes the Else branch and matches only sets
                     ' without a module. For example, module GUID g and count 2 give the filter
                     ' "<module column>='g' AND <count column>=2".
@@ -208,9 +208,9 @@ Partial Public Class SwitchSync
                         End If
                     End If
                 Else
-                    ' With no external name, the association's fixed InternalValue is used
+                    ' With no external name, the association's fixed DefaultValue is used
                     ' directly. DeviceTypeGUID is then not added to the compared columns.
-                    setBtnData(CAIRS.Common.Schema.SetMain.Fields.DeviceTypeGUID.ToString) = SetType(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString)
+                    setBtnData(CAIRS.Common.Schema.SetMain.Fields.DeviceTypeGUID.ToString) = SetType(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
                     setBtnData(CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.DeviceCountGUID.ToString) = 0
                 End If
             Finally
@@ -328,16 +328,16 @@ Partial Public Class SwitchSync
             Try
                 ' The emergency value is stored as raw text, not translated to a GUID. The
                 ' switch column is read only when the association names an external field;
-                ' otherwise the fixed InternalValue is used.
+                ' otherwise the fixed DefaultValue is used.
                 If internalName = CAIRS.Common.Schema.View.ConfiguredSetButtonDetails.SpecialFields.Emergency.ToString Then
                     Dim value As Object = Nothing
 
                     Dim valueString As String
-                    If reportData.Columns.Contains(externalName) AndAlso Not association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalName.ToString) Is DBNull.Value Then
+                    If reportData.Columns.Contains(externalName) AndAlso Not association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.ExternalColumnName.ToString) Is DBNull.Value Then
                         valueString = reportDataRow(externalName).ToString.Trim
                     Else
 
-                        valueString = association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString).ToString.Trim
+                        valueString = association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString).ToString.Trim
                     End If
 
                     value = valueString
@@ -371,8 +371,8 @@ Partial Public Class SwitchSync
 
                                 ' A blank value from the switch falls back to the
                                 ' association's default, when one exists.
-                                If value.ToString = String.Empty AndAlso (Not association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString) Is DBNull.Value) Then
-                                    value = association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString)
+                                If value.ToString = String.Empty AndAlso (Not association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString) Is DBNull.Value) Then
+                                    value = association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
                                 End If
 
                                 If value.ToString = "" Then Continue For ' There is no valid default no sense in translating it down here.
@@ -443,7 +443,7 @@ Partial Public Class SwitchSync
                             Else 'If the field is not in the import file
 
                                 'Get the internal value if there is one
-                                Dim internalValue = association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.InternalValue.ToString)
+                                Dim internalValue = association(CAIRS.Common.Schema.SwitchSyncFieldAssociation.Fields.DefaultValue.ToString)
 
                                 Dim value As Object = Nothing
 

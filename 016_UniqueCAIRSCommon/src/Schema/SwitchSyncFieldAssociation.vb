@@ -94,20 +94,6 @@ Namespace Schema
             InternalTableName
             ExternalColumnName
             DefaultValue
-            DefaultToValue
-            DesignElement
-            InternalFieldName
-            As400Expression
-            CairsDBField
-            SwitchFieldName
-            SwitchTableName
-            ReportViewFieldName
-            CairsTableColumn
-            ExternalTableColumn
-            FieldName
-            InternalName
-            ExternalName
-            InternalValue
         End Enum
     End Class
 End Namespace
