@@ -115,7 +115,7 @@ Public Class ConfiguredSetDataSync
         Dim Cmd As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(DAO)
         Dim inSync As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Complete)
         Dim inProcess As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Processing)
-        Dim inProgress As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Waiting_Evaluation)
+        Dim inProgress As String = GetProcessValueFromEnum(DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Processing)
         Dim notInSwitch As String = GetRecordValueFromEnum(DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Not_In_Switch)
         Cmd.AddRawSQLText("SELECT COUNT(*) AS [Total], ")
         ' Enum values are written into the SQL as integer literals; Live rows count as in sync.
@@ -181,7 +181,7 @@ Public Class ConfiguredSetDataSync
         Cmd.AddRawSQLText("FROM " & tableName & " WHERE ")
         Cmd.AddSQLExpression(SwitchSyncCommonFields.SyncProjectGUID.ToString, "=", projectGuid, DbType.Guid)
         Cmd.AddRawSQLText(" AND ")
-        Cmd.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Waiting_Evaluation, DbType.Int32)
+        Cmd.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", DTO.Table.SwitchSyncProject.SyncRecordProcessingState.Processing, DbType.Int32)
         Dim dbCmd As System.Data.Common.DbCommand = Cmd.BuildDbCommand(True)
         Dim ProcessingRowCount As Integer = DAO.DB.ExecuteScalar(dbCmd)
         Return ProcessingRowCount > 0

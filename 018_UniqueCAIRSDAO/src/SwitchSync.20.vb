@@ -291,11 +291,11 @@ Partial Public Class SwitchSync
 			' RecordState 1, the only state GetRecordsToSync selects. CByte throws if either
 			' state column is DBNull.
 			If CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = DTO.Table.SwitchSyncProject.SwitchSyncRecordState.Unique Then
-			ElseIf CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = 2 Then
-			ElseIf CByte(row(SwitchSyncCommonFields.Record_State.ToString)) = 3 Then
+			ElseIf CByte(row(SwitchSyncCommonFields.Processing_State.ToString)) = 2 Then
+			ElseIf CByte(row(SwitchSyncCommonFields.Processing_State.ToString)) = 3 Then
 			ElseIf row(SwitchSyncCommonFields.Status.ToString).ToString.ToUpper.Contains("EXCEPTION") Then
 			Else
-				row(SwitchSyncCommonFields.Record_State.ToString) = 1
+				row(SwitchSyncCommonFields.Processing_State.ToString) = 1
 			End If
 		Next
 
@@ -380,7 +380,7 @@ Partial Public Class SwitchSync
 		' Only rows waiting to sync (RecordState 1) for this project are returned. Rows set to
 		' 2 by SetRecordToInSync or 3 by SetRecordToError drop out, so a rerun does not repeat
 		' them.
-		DBCommand.AddSQLExpression(SwitchSyncCommonFields.Record_State.ToString, "=", 1, DbType.Int32)
+		DBCommand.AddSQLExpression(SwitchSyncCommonFields.Processing_State.ToString, "=", 1, DbType.Int32)
 		DBCommand.AddRawSQLText(" AND ")
 		DBCommand.AddSQLExpression(SwitchSyncCommonFields.SyncProjectGUID.ToString, "=", syncProjectGuid, DbType.Guid)
 
@@ -406,10 +406,10 @@ Partial Public Class SwitchSync
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
 		DBCommand.AddRawSQLText("UPDATE " & tableName & " SET ")
-		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
+		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Processing_State.ToString & "=")
 		' In sync means RecordState 2 with SyncState reset to 0; the Detail column is left as
 		' it was.
-		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 2, DbType.Int32)
+		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Processing_State.ToString, 2, DbType.Int32)
 		DBCommand.AddRawSQLText(",")
 		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
 		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 0, DbType.Int32)
@@ -423,9 +423,9 @@ Partial Public Class SwitchSync
 		Dim MyDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
 		Dim DBCommand As New DAOHelper.DAOCommandBuilder(MyDAOHelper)
 		DBCommand.AddRawSQLText("UPDATE " & tableName & " SET ")
-		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Record_State.ToString & "=")
+		DBCommand.AddRawSQLText(SwitchSyncCommonFields.Processing_State.ToString & "=")
 		' Error means RecordState 3 plus the message in Detail; SyncState is left as it was.
-		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Record_State.ToString, 3, DbType.Int32)
+		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Processing_State.ToString, 3, DbType.Int32)
 		DBCommand.AddRawSQLText("," & SwitchSyncCommonFields.Status.ToString & "=")
 		DBCommand.AddSQLParameter(SwitchSyncCommonFields.Status.ToString, errorMessage, DbType.String)
 		DBCommand.AddRawSQLText(" WHERE ")
