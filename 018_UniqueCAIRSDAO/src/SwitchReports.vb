@@ -299,7 +299,7 @@ Public Class SwitchReports
         Dim memStream As System.IO.MemoryStream
         Dim tmpDataSet As DataSet = Nothing
 
-        sqlCommand.AddRawSQLText("Select * FROM " & iSchemas.TableName)
+        sqlCommand.AddRawSQLText("Select * FROM [" & iSchemas.TableName & "]")
         sqlCommand.AddRawSQLText(" WHERE ")
         sqlCommand.AddSQLExpression(iSchemas.Fn(Schema.SwitchReports.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
         sqlCommand.AddRawSQLText(" AND ")
@@ -428,12 +428,14 @@ Public Class SwitchReports
         ' report has already been removed.
         InsertSwitchReport_RemoveExistingReports(switchGuid, reportName)
 
-        sqlCommand.AddRawSQLText("INSERT INTO " & lSchema.TableName)
-        sqlCommand.AddRawSQLText("(" & lSchema.Fn(Schema.SwitchReports.Fields.Report_Data) & ",")
+        sqlCommand.AddRawSQLText("INSERT INTO [" & lSchema.TableName & "]")
+        sqlCommand.AddRawSQLText("(" & lSchema.Fn(Schema.SwitchReports.Fields.GUID) & "," & lSchema.Fn(Schema.SwitchReports.Fields.Report_Data) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data_Size) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.Report_Name) & ",")
         sqlCommand.AddRawSQLText(lSchema.Fn(Schema.SwitchReports.Fields.SwitchGUID) & ")")
         sqlCommand.AddRawSQLText(" Values(")
+        sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.GUID), Guid.NewGuid, DbType.Guid)
+        sqlCommand.AddRawSQLText(",")
         sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data), reportData, DbType.Binary)
         sqlCommand.AddRawSQLText(",")
         sqlCommand.AddSQLParameter(lSchema.Fn(Schema.SwitchReports.Fields.Report_Data_Size), reportSize, DbType.Int32)
@@ -454,7 +456,7 @@ Public Class SwitchReports
         Dim lConn As System.Data.Common.DbConnection = lDAO.DB.CreateConnection
         Dim sqlCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(lDAO)
 
-        sqlCommand.AddRawSQLText("DELETE FROM " & lSchema.TableName)
+        sqlCommand.AddRawSQLText("DELETE FROM [" & lSchema.TableName & "]")
         sqlCommand.AddRawSQLText(" WHERE ")
         sqlCommand.AddSQLExpression(lSchema.Fn(Schema.SwitchReports.Fields.SwitchGUID), "=", switchGuid, DbType.Guid)
         sqlCommand.AddRawSQLText(" AND ")

@@ -239,7 +239,7 @@ Public Class SwitchSyncLog
 		' The GUID is passed as text.
 		dao.DB.AddInParameter(callSP, "@guid", DbType.String, syncLogGUID)
 		dao.DB.AddInParameter(callSP, "@tableName", DbType.String, SyncRequestSchema.TableName)
-		dao.DB.AddInParameter(callSP, "@columnName", DbType.String, SyncRequestSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.Time_Completed))
+		dao.DB.AddInParameter(callSP, "@columnName", DbType.String, SyncRequestSchema.Fn(Unique.CAIRS.Common.Schema.SwitchSyncLog.Fields.Date_Time))
 
 		Dim rowsAffected As Integer = dao.DB.ExecuteNonQuery(callSP)
 		Dim retVal As Boolean = rowsAffected > 0

@@ -197,7 +197,7 @@ Public Class SyncDataHelper
                 Throw New System.ApplicationException("Sync cannot start " & _
                           "because the previous sync is still running.")
 
-            ' Cancelling, StartingProcess and unknown values land here.
+            ' Cancelling and unknown values land here.
             Case Else
                 Throw New System.ApplicationException("Unable to run sync while " & _
                           "another sync is in progress.")
@@ -380,8 +380,9 @@ Public Class SyncDataHelper
         dr.Item(fn.FnSyncType) = args.DTOProject.Action
         dr.Item(fn.FnRequestID) = GuidHelper.GuidToDbObject(requestGuid)
         ' With a request GUID the log starts as WaitingForScript, which counts as a running script
-        ' and blocks a new start. Without one it starts as StartingProcess, which blocks a start
-        ' through Case Else. Because RequestID stays empty, CouldScriptBeRunning never reports it
+        ' and blocks a new start. Without one it starts as StartingProcess (the code of
+        ' ReadyToImportData), which the service compares at once and which blocks a start as a sync
+        ' still running. Because RequestID stays empty, CouldScriptBeRunning never reports it
         ' as running.
         If requestGuid.HasValue Then
             dr.Item(fn.FnSyncStatus) = SwitchSyncLog.SwitchSyncStatus.WaitingForScript

@@ -18,11 +18,13 @@ namespace Unique.DTO.Table.SwitchSyncLog
 		Waiting_for_Compare			= 9,
 		Cancellation_Requested		= 10,
 
-		// Names the sync helpers of 016 (SyncDataHelper) use for the same codes.
+		// Names the sync helpers of 016 (SyncDataHelper) use for the same codes. A sync from a file (no switch
+		// request) starts as StartingProcess: its report is there, so it waits for the compare as a log whose
+		// request is done (RequestComplete).
 		Successful					= Completed,
 		WaitingForScript			= Not_Executed,
 		Executing					= Script_In_Process,
-		StartingProcess				= Sync_In_Progress,
+		StartingProcess				= Waiting_for_Compare,
 		Unsuccessful				= Sync_Failed,
 		NotSetup					= Setup_Not_Complete,
 		ReadyToImportData			= Waiting_for_Compare,
@@ -34,11 +36,13 @@ namespace Unique.DTO.Table.SwitchSyncLog
 		ScheduledScriptReadyToBeRun	= 13,
 
 		// Names the 018 sync helpers (CESSwitchSyncHelper, SwitchSync) use for the same codes: a log whose
-		// cancellation was asked for is Cancelled until the sync stops it (then CancelledByUser).
+		// cancellation was asked for is Cancelled until the sync stops it (then CancelledByUser); a log whose
+		// switch request still runs is ReadyForCompare (its script in process) until the request check finds
+		// the request done (RequestComplete: compared at once).
 		Cancelled					= Cancellation_Requested,
 		CancelledByUser				= Sync_Cancelled,
 		Saved						= Not_Executed,
-		ReadyForCompare				= Waiting_for_Compare,
+		ReadyForCompare				= Script_In_Process,
 		RequestComplete				= Waiting_for_Compare,
 		Running						= Sync_In_Progress,
 		Processing					= Sync_In_Progress,
