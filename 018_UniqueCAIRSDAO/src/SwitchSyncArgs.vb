@@ -22,10 +22,10 @@ Public Class SwitchSyncArgs
     Public ReadOnly Performance As New PerformanceWatch()
 
     ''' <summary>
-    ''' Stays Nothing until SetAdvancedParameters runs, so that call must come before the option
-    ''' properties below.
+    ''' Empty until SetAdvancedParameters runs: a sync that stops before reading its options (its
+    ''' report missing) has none, and its Finally still reads them.
     ''' </summary>
-    Private AdvancedArgs As HashSet(Of String)
+    Private AdvancedArgs As New HashSet(Of String)
 
     ''' <summary>
     ''' SyncLogGuid comes from the model's GUID key, not from its SyncLogGuid property. ReportType

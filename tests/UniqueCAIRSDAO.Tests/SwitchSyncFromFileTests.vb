@@ -61,8 +61,9 @@ Public Class SwitchSyncFromFileTests
     Public Sub TheServiceTakesUpASyncFromFileLog()
         Dim ids = AddSwitchAndLog(CInt(SyncStatus.StartingProcess))
 
-        ' The key reports the failed sync by throwing, as it does for any sync that fails.
-        Record.Exception(Sub() WinServiceController.TransferControl(New ModelState("WindowService.PerformSwitchSync"), True, False))
+        ' The key reports the failed sync by throwing, as it does for any sync that fails: the sync's own failure.
+        Dim ex As Exception = Record.Exception(Sub() WinServiceController.TransferControl(New ModelState("WindowService.PerformSwitchSync"), True, False))
+        Assert.Equal("There are no switch reports available for the selected switch.", ex.InnerException.Message)
 
         Assert.Equal(CInt(SyncStatus.Sync_Failed), CInt(Scalar("SELECT SyncStatus FROM SwitchSyncLog WHERE GUID = '" & ids.Item2.ToString & "'")))
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM SwitchSyncLogDetails WHERE SwitchSyncLogGUID = '" & ids.Item2.ToString & "' AND Details LIKE '%There are no switch reports available for the selected switch.%'")))
