@@ -589,14 +589,9 @@ Partial Public Class AddModifyDisplayControl
             Return False
         End Try
 
-        Dim saved As DataSet = TryCast(saveModel.HashTable("DataSet"), DataSet)
         m_modelState = saveModel
-        If saved IsNot Nothing AndAlso saved IsNot m_displayData AndAlso saved.Tables.Count > m_tableIndex Then
-            saved.AcceptChanges()
-            Bind(saved, m_tableIndex)
-        Else
-            AcceptChanges()
-        End If
+        ' The record shown stays shown, with its lists (the save's copy holds none of their rows), as the windows keep the DataSet they loaded (FrmGenericEditDetails.SaveDetails).
+        AcceptChanges()
         Return True
     End Function
 
