@@ -51,7 +51,7 @@ Namespace DTO.Reflection.Utility
                     Dim attAgg As Utilities.DTO.Reflection.AggregateAttribute = attAggregate.GetNullAttributeForOptionInfer
                     ' A per-column AlternateTableName overrides the DTO's table for that field
                     ' only.
-                    Dim useTableName As String = If(attCol.AlternateTableName = String.Empty, If(tableName = String.Empty, tableName, "[" & tableName & "]"), attCol.AlternateTableName)
+                    Dim useTableName As String = If(attCol.AlternateTableName = String.Empty, tableName, attCol.AlternateTableName)
 
                     'item is a column 
                     Dim SelectField As Root.DAOCore.DAODataCommand.ISelectField

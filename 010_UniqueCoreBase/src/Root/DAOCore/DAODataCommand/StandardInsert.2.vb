@@ -414,7 +414,7 @@ Namespace Root.DAOCore.DAODataCommand
 
       sqlBuilder.AddSelectClauseWithFieldList(QueryInfo.SelectClauseDefaultList, False)
       sqlBuilder.AddFromClause()
-      sqlBuilder.AddRawSQLText("[" & TableOrViewName() & "]")
+      sqlBuilder.AddRawSQLText(TableOrViewName())
 
       If QueryInfo.UseNoLock Then
         sqlBuilder.AddNoLock()

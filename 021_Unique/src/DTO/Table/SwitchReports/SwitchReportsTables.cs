@@ -96,7 +96,7 @@ namespace Unique.DTO.Table.SwitchReports
 	/// below. The two declarations must name the same column.
 	/// </summary>
 	[Serializable]
-    [Unique.Utilities.DTO.Reflection.TableOrView("Switch Reports")]
+    [Unique.Utilities.DTO.Reflection.TableOrView("[Switch Reports]")]
     [Unique.Lib.NPoco.TableName("Switch Reports")]
 	[Unique.Lib.NPoco.PrimaryKey("GUID")]
     [Unique.Lib.NPoco.ExplicitColumns]
