@@ -263,8 +263,8 @@ namespace CyveVik.Avaya
                 _PortDumpComplete = value;
                 if (value)
                 {
-                    // Throws if no handler is attached when set to true.
-                    PortDumpCompleteEvent();
+                    // Raised only when a handler is attached.
+                    PortDumpCompleteEvent?.Invoke();
                 }
             }
         }
