@@ -54,7 +54,7 @@ namespace CyveVik.Avaya
                 _ListStationComplete = value;
                 if (value)
                 {
-                    ListStationCompleteEvent();
+                    ListStationCompleteEvent?.Invoke();
                 }
             }
         }
@@ -73,7 +73,7 @@ namespace CyveVik.Avaya
                 _StationDumpComplete = value;
                 if (value)
                 {
-                    StationDumpCompleteEvent();
+                    StationDumpCompleteEvent?.Invoke();
                 }
             }
         }
@@ -134,8 +134,7 @@ namespace CyveVik.Avaya
                     dnList = GetDnListFromListStation(connx);
                 }
 
-                // Raised before any station is read; a missing handler throws here and stops the
-                // dump.
+                // Raised before any station is read.
                 ListStationComplete = true;
 
                 foreach (var dn in dnList)
@@ -176,10 +175,10 @@ namespace CyveVik.Avaya
                         {
                             SwitchRecordFailedToAddToQueueEvent(e);
                         }
+                        continue;
                     }
 
-                    // Failed records are still queued with whatever fields were loaded before the
-                    // error.
+                    // Only records read without error are queued.
                     AddRecordToQueue(aSet);
                 }
                 StationDumpComplete = true;
@@ -247,9 +246,8 @@ namespace CyveVik.Avaya
 
         private List<string> SetTotalRecordsWithoutListStation(StringBuilder rawSyncPhonesSwitchList)
         {
-            // Counts distinct display commands in the capture; each match includes the command
-            // text, so the same extension typed two ways counts twice.
-            Regex reg = new Regex(@"(display|disp)\s(station|stat)\s\d{3,10}", RegexOptions.IgnoreCase);
+            // Counts distinct extensions shown by display commands in the capture.
+            Regex reg = new Regex(@"(display|disp)\s(station|stat)\s(?<DN>\d{3,10})", RegexOptions.IgnoreCase);
             HashSet<string> dnList = new HashSet<string>();
             
             MatchCollection matches = reg.Matches(rawSyncPhonesSwitchList.ToString());
@@ -257,7 +255,7 @@ namespace CyveVik.Avaya
             {
                 foreach (	Match match in matches)
                 {
-                    dnList.Add(match.Value);
+                    dnList.Add(match.Groups["DN"].Value);
                 }
             }
 
