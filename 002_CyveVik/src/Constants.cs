@@ -33,7 +33,7 @@ namespace CyveVik
             /// text, not the escape character; it matches escape bytes only when used as a regex
             /// pattern.
             /// </summary>
-            public const string PAGE_END_EDIT_MODE = "\\e[23;0H\\e[0;7m";
+            public const string PAGE_END_EDIT_MODE = "\\e\\[23;0H\\e\\[0;7m";
             public static class KeyCommands
             {
                 /// <summary>
