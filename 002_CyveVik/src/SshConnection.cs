@@ -99,6 +99,16 @@ namespace CyveVik
 			LogComm(retVal);
 		}
 
+		private void ReleaseShellStream()
+		{
+			if (_shellStream != null)
+			{
+				_shellStream.DataReceived -= _shellStream_DataReceived;
+				_shellStream.Dispose();
+				_shellStream = null;
+			}
+		}
+
 		private string FromBytes(byte[] bytes)
 		{
 			// The encoding is ASCII, set in SetupConnectionInfo.
@@ -127,8 +137,10 @@ namespace CyveVik
 						this.SendCommand("logoff");
 						BypassConnected = false;
 					}
+					this.ReleaseShellStream();
 					_client.Disconnect();
 				}
+				this.ReleaseShellStream();
 			}
 		}
 
@@ -177,6 +189,8 @@ namespace CyveVik
 		{
 			var td = this.connectionDictionary[CONN_ENUM_STRING_1];
 
+			this.ReleaseShellStream();
+			_client?.Dispose();
 			_client = new SshClient(SetupConnectionInfo(td.ip, this.GetIntPort(td.port), td.user, td.password, td.authMethod));
 			_client.Connect();
 
@@ -226,6 +240,8 @@ namespace CyveVik
 			var bypass = this.connectionDictionary[CONN_ENUM_STRING_1];
 
 			LogEvent("Connecting through teleboss " + bypass.ip + ".", true);
+			this.ReleaseShellStream();
+			_client?.Dispose();
 			_client = new SshClient(SetupConnectionInfo(bypass.ip, this.GetIntPort(bypass.port), bypass.user, bypass.password, bypass.authMethod));
 			_client.Connect();
 			LogEvent("Teleboss connection successful!", true);
