@@ -349,8 +349,8 @@ namespace Infragistics.UltraGauge.Design
                 this.needleMidWidth.Value = radialNeedle.MidWidth;
                 this.needleEndWidth.Value = radialNeedle.EndWidth;
 
-                // A null radial needle value skips this block, so neither value editor is refilled
-                // and both keep whatever the previous selection left in them.
+                // A null radial needle value skips this block; the value editors are then cleared
+                // below without changing the needle.
                 if (radialNeedle.Value != null)
                 {
                     DateTime val;
@@ -388,11 +388,17 @@ namespace Infragistics.UltraGauge.Design
                         }
                     }
                 }
+                else
+                {
+                    this.needleTimeAxisTab.Tabs[radialNeedle.Scale.Axis is TimeAxis ? "timeAxis" : "numericAxis"].Selected = true;
+                    this.needleValueDateTime.Value = null;
+                    this.needleValue.Value = 0.0;
+                }
                 if (radialNeedle.Precision != null && radialNeedle.Precision.ToString() == "")
                     this.needlePrecision.Value = 0.0;
-                else if (radialNeedle.Precision != null && !(radialNeedle.Precision is DateTime))
+                else if (radialNeedle.Precision != null && !(radialNeedle.Precision is DateTime || radialNeedle.Precision is TimeSpan))
                     this.needlePrecision.Value = Convert.ToDouble(radialNeedle.Precision);
-                else if (radialNeedle.Precision is DateTime)
+                else if (radialNeedle.Precision is DateTime || radialNeedle.Precision is TimeSpan)
                     this.needlePrecisionSpan.Value = radialNeedle.Precision;
 
                 this.needleStartExtent.Value = radialNeedle.StartExtent;
