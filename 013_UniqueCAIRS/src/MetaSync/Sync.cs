@@ -146,9 +146,9 @@ namespace Unique.CAIRS.MetaSync
         internal T JsonCustomObject
         {
             get { return _jsonCustomObject; }
-            // Setting the custom object marks only the standard flag, so the custom JSON is
-            // serialized only if JsonCustom was also set.
-            set { _jsonCustomObject = value; _JsonUpdated = true; }
+            // Setting the custom object marks both flags, so the custom JSON is serialized and
+            // the record is saved.
+            set { _jsonCustomObject = value; _JsonUpdated = true; _JsonCustomUpdated = true; }
         }
 
         internal abstract void DoSpecificSync();
