@@ -94,6 +94,7 @@ namespace Unique.CAIRS.Metadata_Actions
             {
                 try
                 {
+                    int countBefore = files.Count;
                     List<MetaRow> results = ParseMultipleMetaJsonStorageItems(filesList[i].Json, otherMetadata, st, files);
 
                     // Any rows returned are error rows, so the file is reported through them
@@ -102,11 +103,12 @@ namespace Unique.CAIRS.Metadata_Actions
                         resultSet.Tables[0].Rows.AddRange(results);
                     else
                     {
-                        // The success row names the last accepted entry in files. If nothing has
-                        // been accepted yet, this index throws and the catch reports the file as
+                        // The success row names the last accepted entry in files. If this file
+                        // added no entry, this index throws and the catch reports the file as
                         // failed.
-                        SystemMetadataCategory catname = (SystemMetadataCategory)files[files.Count - 1].PrimaryList[0].MetadataCategory;
-                        row = ImportMetadata.CreateImportMetaRow(true, catname + ": " + files[files.Count - 1].PrimaryList[0].Caption);
+                        int last = files.Count > countBefore ? files.Count - 1 : files.Count;
+                        SystemMetadataCategory catname = (SystemMetadataCategory)files[last].PrimaryList[0].MetadataCategory;
+                        row = ImportMetadata.CreateImportMetaRow(true, catname + ": " + files[last].PrimaryList[0].Caption);
                         resultSet.Tables[0].Rows.Add(row);
                     }
                 }
@@ -116,6 +118,7 @@ namespace Unique.CAIRS.Metadata_Actions
                     // report.
                     row = ImportMetadata.CreateImportMetaRow(false, "Failed to import " + filesList[i].Name + " - " + ex.Message);
                     resultSet.Tables[0].Rows.Add(row);
+                    failImportFileList.Add(i);
                 }
             }
 
@@ -209,9 +212,9 @@ namespace Unique.CAIRS.Metadata_Actions
                 List<MetaRow> validation = ValidateFile(file);
                 errorList.AddRange(validation);
 
-                // errorList accumulates over the whole upload. Once any entry fails, no later
-                // entry from the same upload is kept.
-                if (!errorList.Any())
+                // errorList accumulates over the whole upload. Each entry is kept only if it
+                // passes its own validation.
+                if (!validation.Any())
                 {
                     files.Add(file);
 
