@@ -82,7 +82,7 @@ namespace Unique.CAIRS.Repairs
             var dt1= GetExistingCiscoPhonesDataTable(fillSchemaOnly: true);
 
             // The conversion runs only while an old column still exists. If only one of the two
-            // columns exists, reading the other below throws.
+            // columns exists, the phone keeps its current GUID for the other one.
             if (dt1.Columns.Contains(OLD_PHONE_MODEL_COLUMN_NAME) || dt1.Columns.Contains(OLD_PHONE_TEMPLATE_COLUMN_NAME))
             {
                 var dt = GetExistingCiscoPhonesDataTable(fillSchemaOnly: false);
@@ -91,14 +91,12 @@ namespace Unique.CAIRS.Repairs
                 {
                     var row = dt.Rows[i];
 
-                    string existingPhoneModelName = row[OLD_PHONE_MODEL_COLUMN_NAME].ToString();
-                    string existingPhoneTemplateName = row[OLD_PHONE_TEMPLATE_COLUMN_NAME].ToString();
                     Guid switchGuid = GuidHelper.ObjectToGuid(row["SwitchGUID"]);
 
                     // Each phone's names are saved per switch. The returned GUID identifies the
                     // concrete row, whether it is new or reused.
-                    var newModelGuid = _PhoneModelConverter.SaveToConcreteTable(existingPhoneModelName, switchGuid);
-                    var newTemplateGuid = _PhoneTemplateConverter.SaveToConcreteTable(existingPhoneTemplateName, switchGuid);
+                    object newModelGuid = dt.Columns.Contains(OLD_PHONE_MODEL_COLUMN_NAME) ? _PhoneModelConverter.SaveToConcreteTable(row[OLD_PHONE_MODEL_COLUMN_NAME].ToString(), switchGuid) : row["PhoneModelGUID"];
+                    object newTemplateGuid = dt.Columns.Contains(OLD_PHONE_TEMPLATE_COLUMN_NAME) ? _PhoneTemplateConverter.SaveToConcreteTable(row[OLD_PHONE_TEMPLATE_COLUMN_NAME].ToString(), switchGuid) : row["PhoneTemplateGUID"];
 
                     var cpGuid = GuidHelper.ObjectToGuid(row["GUID"]);
 
@@ -109,7 +107,7 @@ namespace Unique.CAIRS.Repairs
             }
         }
 
-        private void UpdateCiscoPhoneRecord(Guid recGuid, Guid newPhoneModelGuid, Guid newPhoneTempGuid)
+        private void UpdateCiscoPhoneRecord(Guid recGuid, object newPhoneModelGuid, object newPhoneTempGuid)
         {
             var cmdText = "UPDATE CiscoPhone SET PhoneModelGUID = @0, PhoneTemplateGUID = @1 WHERE GUID = @2";
             // This raw update sets the new GUID columns only. The old string columns are left in
