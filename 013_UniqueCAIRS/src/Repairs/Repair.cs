@@ -59,13 +59,13 @@ namespace Unique.CAIRS.Repairs
                 // Skip when the database is already at or past this repair's version, unless the
                 // repair must always run; an unparsable current version lets every repair through.
                 if (!curr.AlwaysRun && BaseConvertData.IsVersionNumberValid(currentVersion) && BaseConvertData.Compare(currentVersion, curr.NeededVersion) != -1) continue;
-                // Only Always and OnlyBefore go to the pre-change list; every other setting lands
-                // in the post-change list, so an Always repair runs before the schema change only.
+                // Only Always and OnlyBefore go to the pre-change list; every setting other than
+                // OnlyBefore lands in the post-change list, so an Always repair runs in both.
                 if (curr.RunBeforeSetting == IClsConvertData.RunBeforeOption.Always || curr.RunBeforeSetting == IClsConvertData.RunBeforeOption.OnlyBefore)
                 {
                     _RepairsBeforeChanges.Add(curr);
                 }
-                else
+                if (curr.RunBeforeSetting != IClsConvertData.RunBeforeOption.OnlyBefore)
                 {
                     _RepairsAfterChanges.Add(curr);
                 }
@@ -81,7 +81,7 @@ namespace Unique.CAIRS.Repairs
             // Reads the first Version row; with "where 1=1" any row qualifies, so the table is
             // expected to hold a single version record.
             Lib.Model.Display.Version versionRecord = Lib.Model.Display.CairsSqlServerDB.Record<Lib.Model.Display.Version>.FirstOrDefault("where 1=1");
-            return versionRecord.Version_Number;
+            return versionRecord?.Version_Number;
         }
 
         private void FixSystemMetadataMainTable(ConversionDataParams oldParameters)
