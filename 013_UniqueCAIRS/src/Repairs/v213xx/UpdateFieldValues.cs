@@ -68,7 +68,7 @@ namespace Unique.CAIRS.Repairs.v213xx
                     if (_RenameDateToUse != DateTime.MinValue)
                     {
                         changes =
-                        metadata.Where(x => (x.Value.Action == SchemaChanges.Table_Rename) && x.Value.DateChanges.Date >= _RenameDateToUse)
+                        metadata.Where(x => (x.Value.Action == SchemaChanges.Table_Rename) && x.Value.DateChanges.Date >= _RenameDateToUse.Date)
                             .OrderBy(x => x.Value.DateChanges)
                             .ToList();
                     }
@@ -146,8 +146,7 @@ namespace Unique.CAIRS.Repairs.v213xx
 
         /// <summary>
         /// Runs once per table rename and appends only to TableRenameUpdateQuery. The recent-record
-        /// and prefix updates are appended once for every list entry, so they repeat. Running them
-        /// again changes nothing further.
+        /// and prefix updates are appended once, after the table name updates for every list entry.
         /// </summary>
         private void RenameTableFieldValues(SchemaTableViewChange renameCol)
         {
@@ -156,25 +155,18 @@ namespace Unique.CAIRS.Repairs.v213xx
             foreach (var t in renameFieldValues.TableNameFieldList)
             {
                 RenameTableNameFieldValues(t, renameCol);
-
-                if (_RecentRecordTableExists)
-                {
-                    RenameRecentRecordTitleFieldValues(renameCol);
-                }
-                
-                RenameFieldNameFieldValuesForTableRename(renameCol);
             }
 
             foreach (var t in renameFieldValues.CairsNetList)
             {
                 RenameTableNameFieldValues(t, renameCol);
-
-                if (_RecentRecordTableExists)
-                {
-                    RenameRecentRecordTitleFieldValues(renameCol);
-                }
-                RenameFieldNameFieldValuesForTableRename(renameCol);
             }
+
+            if (_RecentRecordTableExists)
+            {
+                RenameRecentRecordTitleFieldValues(renameCol);
+            }
+            RenameFieldNameFieldValuesForTableRename(renameCol);
         }
         /// <summary>
         /// Handles a column rename on the view keyed by newTableName, appending to the current
@@ -304,11 +296,11 @@ namespace Unique.CAIRS.Repairs.v213xx
             // Change history rows are narrowed to records of this schema key through
             // SystemDataChange and SystemRecordReference. Without the joins, a field of the same
             // name on another table would also be renamed.
-            FieldRenameUpdateQuery.Append("UPDATE SystemDataChangeDetail SET Field_Name = @0 WHERE Field_Name IN " +
-                "(SELECT Field_Name FROM SystemDataChangeDetail dcd JOIN SystemDataChange dc ON dcd.SystemDataChangeGUID = dc.GUID " +
+            FieldRenameUpdateQuery.Append("UPDATE dcd SET Field_Name = @0 " +
+                "FROM SystemDataChangeDetail dcd JOIN SystemDataChange dc ON dcd.SystemDataChangeGUID = dc.GUID " +
                 "JOIN SystemRecordReference srr ON dc.SystemRecordReferenceGUID = srr.GUID " +
                 "WHERE srr.SchemaKey = @1 " +
-                "   AND dcd.Field_Name = @2) "
+                "   AND dcd.Field_Name = @2 "
                , renameCol.NewFieldName, newTableName, renameCol.OldFieldName);
 
             _FieldRenameCount += 1;
