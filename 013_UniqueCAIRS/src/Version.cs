@@ -196,15 +196,22 @@ namespace Unique.CAIRS
         }
 
         /// <summary>
-        /// This leaves the override connection string set to connString and does not restore it. A
-        /// missing Version row throws a NullReferenceException.
+        /// This sets the override connection string to connString for the lookup and restores it
+        /// afterwards. A missing Version row returns null.
         /// </summary>
         public static string GetCurrentVersion(string connString)
         {
             var originalConnString = DAOSettings.OverrideConnectionString;
             DAOSettings.OverrideConnectionString = connString;
-            var version = CairsSqlServerDB.Record<Unique.Lib.Model.Display.Version>.FirstOrDefault("where 1=1");
-            return version.Version_Number;
+            try
+            {
+                var version = CairsSqlServerDB.Record<Unique.Lib.Model.Display.Version>.FirstOrDefault("where 1=1");
+                return version?.Version_Number;
+            }
+            finally
+            {
+                DAOSettings.OverrideConnectionString = originalConnString;
+            }
         }
 
         public static string GetCurrentVersion()
