@@ -148,7 +148,7 @@ namespace Unique.CAIRS.WPF.Areas.BulkImport
         {
             // This index points into the list as it was before this merge. It is read only to find
             // instances worth reusing.
-            var systemFieldIndex = model.IndexSystemFieldListByCaption();
+            Dictionary<string, SystemField> systemFieldIndex = model.IndexSystemFieldListByFieldName();
 
             var referenceTable = p_referenceData.Tables[0];
             List<SystemField> systemFieldList = new List<SystemField>();
@@ -166,10 +166,10 @@ namespace Unique.CAIRS.WPF.Areas.BulkImport
                 // An existing field with the same key is reused instead of the new instance.
                 // Associations that already point at it stay attached, and only its DataType and
                 // MaxLength are refreshed.
-                if (systemFieldIndex.TryGetValue(col.ColumnName, out int indexPos))
+                if (systemFieldIndex.TryGetValue(col.ColumnName, out SystemField existingField))
                 {
                     // provides a loop back to track associations
-                    field = model.SystemFieldList[indexPos];
+                    field = existingField;
                 }
 
                 field.DataType = col.DataType;
