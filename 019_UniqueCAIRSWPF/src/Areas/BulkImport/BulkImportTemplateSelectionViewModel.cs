@@ -286,9 +286,9 @@ namespace Unique.CAIRS.WPF.Areas.BulkImport
                 return;
 
             var oldSheet = SelectedFile.LastUsedSheet;
-            // Sheet numbers of zero or below are treated as no previous sheet, which covers the -1
+            // Negative sheet numbers are treated as no previous sheet, which covers the -1
             // placeholder and error entries.
-            if ((oldSheet?.SheetNumber ?? -1) <= 0)
+            if ((oldSheet?.SheetNumber ?? -1) < 0)
                 oldSheet = null;
 
             var lst = new List<WorkSheetName>(1);
@@ -378,7 +378,8 @@ namespace Unique.CAIRS.WPF.Areas.BulkImport
                 var result = await getMatchingTemplateTask;
                 MatchingTemplateList = new ObservableCollection<BulkImportViewModel>(result);
 
-                Template = SelectedFile.LastTemplate;
+                if (SelectedFile.LastTemplate != null)
+                    Template = SelectedFile.LastTemplate;
             }
         }
 
@@ -468,8 +469,19 @@ namespace Unique.CAIRS.WPF.Areas.BulkImport
         {
             var lst = new List<BulkImportViewModel>();
 
-            var loadResult = LoadSelectedFileHeading();
-            var dtResult = await loadResult;
+            DataTable dtResult;
+            try
+            {
+                var loadResult = LoadSelectedFileHeading();
+                dtResult = await loadResult;
+            }
+            catch (Exception)
+            {
+                var errorItem = new BulkImportViewModel();
+                errorItem.ConfigName = ERROR_TEMPLATE_NAME;
+                lst.Add(errorItem);
+                return lst;
+            }
 
             await Task.Run(() =>
             {
