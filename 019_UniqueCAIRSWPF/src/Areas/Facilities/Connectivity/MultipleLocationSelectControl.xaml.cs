@@ -146,15 +146,16 @@ namespace Unique.CAIRS.WPF.Areas.Facilities.Connectivity
                         opSelection.Add(opThis);
                     }
 
-                    // The full alternate list is offered only when no assignment is selected.
-                    // Otherwise the selected one is the single option.
-                    if (opSelection.Count == 0)
+                    // The full alternate list is always offered, after the selected assignment if any.
+                    foreach (var ca in this.AlternateAssignmentList)
                     {
-                        foreach (var ca in this.AlternateAssignmentList)
+                        if (Equals(ca, this.SelectedAssignment))
                         {
-                            var op = new OptionSet.OptionSetItem(ca, ca.Caption);
-                            opSelection.Add(op);
+                            continue;
                         }
+
+                        var op = new OptionSet.OptionSetItem(ca, ca.Caption);
+                        opSelection.Add(op);
                     }
 
                     var opResult = Element.Form.FrmOptionSet.ShowNewOptions(
