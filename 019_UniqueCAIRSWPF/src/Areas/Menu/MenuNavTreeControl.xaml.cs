@@ -14,13 +14,16 @@ namespace Unique.CAIRS.WPF.Areas.Menu
 		}
 
 		/// <summary>
-		/// Subscribes on every new value, so menu clicks from elsewhere select the matching node.
+		/// Moves the subscription to every new value, so menu clicks from elsewhere select the matching node.
 		/// </summary>
 		private static void OnNavViewModelChanged(DependencyObject d, DependencyPropertyChangedEventArgs e)
 		{
 			if (d is not MenuNavTreeControl treeControl)
 				return;
-			treeControl.NavViewModel.MenuClicked += treeControl.NavViewModel_MenuClicked;
+			if (e.OldValue is MenuNavViewModel oldViewModel)
+				oldViewModel.MenuClicked -= treeControl.NavViewModel_MenuClicked;
+			if (e.NewValue is MenuNavViewModel newViewModel)
+				newViewModel.MenuClicked += treeControl.NavViewModel_MenuClicked;
 		}
 
 		private void NavViewModel_MenuClicked(object sender, MenuItemEventArgs e)
