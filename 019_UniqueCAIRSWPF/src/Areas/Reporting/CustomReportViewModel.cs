@@ -303,7 +303,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
         {
             // Climbs parent links until the root, whose Parent is null. For a field on C under B
             // under A the set gains C, B and A.
-            for (var src = field.Source.Source; src != null; src = src.Parent)
+            for (var src = field.Source?.Source; src != null; src = src.Parent)
             {
                 result.Add(src.SchemaKey);
             }
@@ -1481,6 +1481,14 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
                 if (customData.DistributionList != null)
                 {
                     DistributionList = new ObservableCollection<DistributionMember>(customData.DistributionList);
+                    m_distributionList.CollectionChanged += DistributionList_CollectionChanged;
+                    foreach (var member in m_distributionList)
+                    {
+                        if (member != null && member.IsTemplateRow)
+                        {
+                            member.PropertyChanged += NewDistributionMember_PropertyChanged;
+                        }
+                    }
                 }
                 if (customData.SelectedCustomDeliveryOptions != null)
                 {
