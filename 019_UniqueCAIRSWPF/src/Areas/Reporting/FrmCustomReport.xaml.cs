@@ -580,7 +580,7 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
                     reportAction.ExternalIntegrationModel = DataMenu.ExternalIntegrationSet;
                 }
 
-                GenerateReportCallback(this, reportAction);
+                GenerateReportCallback?.Invoke(this, reportAction);
 
                 // The window closes only after both the store and the callback have finished
                 // without an exception.
