@@ -78,8 +78,9 @@ namespace Unique.CAIRS.WPF.Areas.Reporting
             this.ViewModel.ParentKey = layout?.Layout?.SchemaKey;
             ViewModel.ReportType = SystemMetadataCategory.LayoutModule;
             // This path builds the list in place from the layout's panes with no background call.
-            // LoadException is not reset here, so an earlier error or loading message stays
-            // visible.
+            // LoadException is cleared here, so an earlier error or loading message does not hide
+            // the list.
+            ViewModel.LoadException = null;
             ViewModel.ViewList = null;
             
             // add relevant panes to the report list
