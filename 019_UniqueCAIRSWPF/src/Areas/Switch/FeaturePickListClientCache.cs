@@ -85,7 +85,15 @@ namespace Unique.CAIRS.WPF.Areas.Switch
             {
                 if (modelLoad.Exception != null)
                 {
-                    return;
+                    // Drop the pending entry and the loading placeholder so a later request loads again.
+                    m_dictLoading.Remove((Guid)modelLoad.HashTable["CustomDTOValue"]);
+                    Unique.DTO.Table.StandardSetDevice.DTOBasic failedDTO = (Unique.DTO.Table.StandardSetDevice.DTOBasic)modelLoad.HashTable["StandardSetDevice"];
+                    FeaturePickListModel cachedList;
+                    if (m_dictPickList.TryGetValue(failedDTO.SwitchGUID, out cachedList) && cachedList.IsLoading)
+                    {
+                        m_dictPickList.Remove(failedDTO.SwitchGUID);
+                    }
+                    throw modelLoad.Exception;
                 }
 
                 FeaturePickListModel pickList = (FeaturePickListModel)modelLoad.HashTable["CustomDropDown"];
@@ -95,15 +103,14 @@ namespace Unique.CAIRS.WPF.Areas.Switch
                 StandardSetViewModel standardSetView = m_dictLoading[uniqueCustom];
                 m_dictLoading.Remove(uniqueCustom);
 
-                // Nothing is stored or applied for a standard set whose form has closed.
+                Unique.DTO.Table.StandardSetDevice.DTOBasic standardSetDTOCallback = (Unique.DTO.Table.StandardSetDevice.DTOBasic)modelLoad.HashTable["StandardSetDevice"];
+                // Cached under the switch the load was made for.
+                m_dictPickList[standardSetDTOCallback.SwitchGUID] = pickList;
+
+                // Nothing is applied to a standard set whose form has closed.
                 if (standardSetView.FormClosed) return;
 
                 // Switch Context
-                Unique.DTO.Table.StandardSetDevice.DTOBasic standardSetDTO = standardSetView.GetSetDTO();
-                // Cached under the switch the set has now, which is read again after the load.
-                m_dictPickList[standardSetDTO.SwitchGUID] = pickList;
-
-                Unique.DTO.Table.StandardSetDevice.DTOBasic standardSetDTOCallback = (Unique.DTO.Table.StandardSetDevice.DTOBasic)modelLoad.HashTable["StandardSetDevice"];
                 Unique.DTO.Table.StandardSetDevice.DTOBasic standardSetDTOCurrent = standardSetView.GetSetDTO();
                 // If the set moved to another switch while loading, the list belongs to the old
                 // switch and is not applied.
