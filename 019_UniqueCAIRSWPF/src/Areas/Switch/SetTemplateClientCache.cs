@@ -58,10 +58,14 @@ namespace Unique.CAIRS.WPF.Areas.Switch
       {
          try
          {
-            if (modelLoad.Exception != null) { return; }
             Guid customDTOValue = (Guid)modelLoad.HashTable["CustomDTOValue"];
             var standardSetView = m_dictLoading[customDTOValue];
             m_dictLoading.Remove(customDTOValue);
+            if (modelLoad.Exception != null)
+            {
+               MessageBox.Show("Failed to load set template: " + modelLoad.Exception.ToString());
+               return;
+            }
 
             var setTemplate = UpdateTemplateInCache(modelLoad, standardSetView);
             if (setTemplate == null) return;
