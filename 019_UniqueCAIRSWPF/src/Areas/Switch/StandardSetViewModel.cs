@@ -761,7 +761,8 @@ namespace Unique.CAIRS.WPF.Areas.Switch
         }
 
         /// <summary>
-        /// A new sync request for this set record that deletes the record during sync. History
+        /// A new sync request for this set record that deletes the record during sync only when
+        /// isDeleteSchedule is set. History
         /// tracking starts after the fields are filled, so the initial values are not counted as
         /// changes.
         /// </summary>
@@ -771,7 +772,7 @@ namespace Unique.CAIRS.WPF.Areas.Switch
             DTOStateWrapper<SwitchSyncRequest.DTOBasic> changeSchedule = new DTOStateWrapper<SwitchSyncRequest.DTOBasic>();
 
             changeSchedule.StartNew(true);
-            changeSchedule.DTO.DeleteRecordDuringSync = true;
+            changeSchedule.DTO.DeleteRecordDuringSync = isDeleteSchedule;
             changeSchedule.DTO.RequestDateandTime = DateTime.Now;
             changeSchedule.DTO.SwitchGUID = setDTO.SwitchGUID;
             changeSchedule.DTO.SyncRecordGUID = setDTO.GUID;
