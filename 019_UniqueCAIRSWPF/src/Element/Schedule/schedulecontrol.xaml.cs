@@ -344,8 +344,8 @@ namespace Unique.CAIRS.WPF.Element.Schedule
 
 			// recurrence range
 			NewSchedule.StartDate = dtpRecurrenceStartDate.Value.GetValueOrDefault(DateTime.Now);
-			// The end date is read from the picker even when No End Date is selected.
-			NewSchedule.EndDate = dtpRecurrenceEndDate.Value;
+			// The end date is read from the picker only when an end date is selected.
+			NewSchedule.EndDate = cboEndDateSet.IsChecked.GetValueOrDefault() ? dtpRecurrenceEndDate.Value : null;
 
 			// schedule start time
 			NewSchedule.StartTime = cboStartTime.Text;
