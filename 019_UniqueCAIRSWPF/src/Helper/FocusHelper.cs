@@ -18,6 +18,10 @@ namespace Unique.CAIRS.WPF.Helper
         private bool m_gotFocused;
         public static void SetFocus(FrameworkElement frm, UIElement control)
         {
+            if (m_lastHelper != null && m_lastHelper.m_frm == frm)
+            {
+                m_lastHelper.m_frm.Loaded -= m_lastHelper.Form_Loaded;
+            }
             FocusHelper helper = new FocusHelper(frm, control);
             m_lastHelper = helper;
         }
