@@ -535,7 +535,10 @@ namespace Unique.CAIRS.WPF.NetworkTools
     private void ServerAsyncDisconnected(object sender, ModelState e)
     {
       // The timer exists only after a successful server-mode connect in ServerAsyncConnected.
-      _getBufferTimer.Dispose();
+      if (_getBufferTimer != null)
+      {
+        _getBufferTimer.Dispose();
+      }
       SetupForm();
     }
 
@@ -560,9 +563,9 @@ namespace Unique.CAIRS.WPF.NetworkTools
     {
       // Foreground applies to the whole text box, not just the appended text. It ends as White on
       // every call.
-      txtBox_Console.Foreground = Brushes.Red;
-      txtBox_Console.AppendText(errorText);
-      txtBox_Console.Foreground = Brushes.White;
+      txtBox_ConsoleViewer.Foreground = Brushes.Red;
+      txtBox_ConsoleViewer.AppendText(errorText);
+      txtBox_ConsoleViewer.Foreground = Brushes.White;
 
       System.Windows.MessageBox.Show(errorText, "Oops");
     }
