@@ -85,6 +85,7 @@ namespace Unique.SwitchAPI.Avaya
                 // This makes Standard the main connection, so the port validated below is the
                 // Standard connection's port.
                 if (!SetMainConnectionForAvaya(AllConnectionInfoDtos["Standard"], "Standard")) { throw new Exception("A passthrough switch connection, " + "Standard" + " is created but not all fields are populated.  Please see Service Manager for more details."); }
+                if (string.IsNullOrEmpty(ClientIPorHostName)) { ClientIPorHostName = IPAddress; }
                 int port;
                 // The port must be present and parse as an int. For example, "abc" or a null port
                 // stops the connect with an exception.
