@@ -369,9 +369,15 @@ namespace Unique.CAIRS.Common.Actions
         /// </value>
         public bool HasAdditionalActionClasses
         {
-            // The constructor always assigns the list and nothing clears it. So this is true for
-            // every constructed instance, however many categories or classes it holds.
-            get { return m_lstActionCategories != null; }
+            // True when at least one category holds an action class; empty categories do not count.
+            get {
+                foreach (CategoryClass category in m_lstActionCategories.Values) {
+                    if (category.ActionItemList.Count > 0) {
+                        return true;
+                    }
+                }
+                return false;
+            }
         }
 
 
