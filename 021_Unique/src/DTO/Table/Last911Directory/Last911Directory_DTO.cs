@@ -87,6 +87,7 @@ namespace Unique.DTO.Table.Last911Directory
 		static public bool IsMatch(DTOBasic first, DTOBasic second)
 		{
 			if(first.DirectoryLineGUID != second.DirectoryLineGUID) return false;
+			if(first.VersionStamp != second.VersionStamp) return false;
 	
 			return true;
 		}
