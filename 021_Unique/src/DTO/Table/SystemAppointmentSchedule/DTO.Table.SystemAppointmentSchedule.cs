@@ -1,5 +1,6 @@
 using System;
 using System.Data.Common;
+using System.Linq;
 
 using Unique.CoreBase.Root.DAOCore;
 using Unique.CoreBase.Root.DAOCore.DAODataCommand;
@@ -354,8 +355,10 @@ namespace Unique.DTO.Table.SystemAppointmentSchedule
 			// Nullable bool: null matches only null.
 			if (first.AllDayEvent != second.AllDayEvent) return false;
 			if (first.OwnerKey != second.OwnerKey) return false;
-			// Recurrence is not compared, so records that differ only in their recurrence bytes
-			// still match.
+			// Recurrence is compared by its byte contents; null matches only null.
+			if (!(first.Recurrence == second.Recurrence
+				|| (first.Recurrence != null && second.Recurrence != null
+					&& first.Recurrence.SequenceEqual(second.Recurrence)))) return false;
 			if (first.RecurrenceGUID != second.RecurrenceGUID) return false;
 			if (first.DataKeyGUID != second.DataKeyGUID) return false;
 			if (first.ReminderEnabled != second.ReminderEnabled) return false;
