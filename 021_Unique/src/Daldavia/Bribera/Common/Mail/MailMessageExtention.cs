@@ -38,7 +38,9 @@ namespace Daldavia.Bribera.Common.Mail
                 ConstructorInfo mailWriterConstructor = mailWriterType.GetConstructor(BindingFlags.Instance | BindingFlags.NonPublic, null, new Type[] { typeof(Stream) }, null);
 
                 // Create the mail writer
-                object mailWriter = mailWriterConstructor.Invoke(new object[] { file });
+                object mailWriter = mailWriterConstructor != null
+                    ? mailWriterConstructor.Invoke(new object[] { file })
+                    : mailWriterType.GetConstructor(BindingFlags.Instance | BindingFlags.NonPublic, null, new Type[] { typeof(Stream), typeof(bool) }, null).Invoke(new object[] { file, true });
 
                 // Get the method info for the email send
                 MethodInfo sendMethod = typeof(MailMessage).GetMethod("Send", BindingFlags.Instance | BindingFlags.NonPublic);
