@@ -127,8 +127,8 @@ namespace Unique.Framework.BulkChange
 
         /// <summary>
         /// A non-blank source value wins over the default. A DBNull or empty source value falls
-        /// back to the default, and a field with neither is left out of the key. searchValues is
-        /// only for messages, e.g. "Code: ABC, Region: WEST".
+        /// back to the default; a mapped field with neither keeps its blank value in the key, an
+        /// unmapped one is left out. searchValues is only for messages, e.g. "Code: ABC, Region: WEST".
         /// </summary>
         private Dictionary<String, object> GetDependencyLookupSearchKey(BulkChangeProperties blkChangeProps, DataRow drSource, DependencyFieldDefinition dep, out string searchValues, out bool hasMapping)
         {
@@ -150,6 +150,15 @@ namespace Unique.Framework.BulkChange
                     var objVal = blkChangeProps.Process.CaseSensitive ? externalFld : ToUpper(externalFld);
                     searchKey.Add(depFld, objVal);
                     AppendToStringWithComma(ref searchValues, depFld + ": " + objVal);
+                }
+                else if (blkChangeProps.Association.ExternalFields.TryGetValue(depFld, out externalFld) && !String.IsNullOrEmpty(externalFld))
+                {
+                    // A blank mapped value stays in the key (the lookup reads every mapped field)
+                    // but is no mapping by itself, so a row of only blanks is still not looked up.
+                    var objVal = blkChangeProps.Process.CaseSensitive ? drSource[externalFld] : ToUpper(drSource[externalFld]);
+                    searchKey.Add(depFld, objVal);
+                    AppendToStringWithComma(ref searchValues, depFld + ": " + objVal);
+                    continue;
                 }
 
                 // externalFld holds whichever lookup ran last. It is the column name if the row
@@ -247,10 +256,9 @@ namespace Unique.Framework.BulkChange
                     recStatus.Messages.Add(new StatusMessage { Message = ex.Message, DetailedMessage = ex.ToString() });
                     failCnt++;
                 }
-                // The status is recomputed after each record, so the last call reflects the
-                // totals.
-                UpdateRecord_SetRecordStatus(recStatus, passCnt, failCnt);
             }
+            // The status is computed once after all records, from the totals.
+            UpdateRecord_SetRecordStatus(recStatus, passCnt, failCnt);
         }
 
         private void UpdateRecord_ResolveFields(BulkChangeProperties blkChangeProps, BulkChangeDefinition blkDef, Dictionary<string, CompositeDictionary<Dictionary<string, object>, List<Dictionary<string, object>>>> dependencyLookup, RecordStatus recStatus, DataRow drSource, IDictionary<String, Object> updateRecord, BulkChangeUtil blkChgUtil)
