@@ -237,7 +237,7 @@ namespace Unique.Framework.CallRecord
             DateTime maxDateTime = isMigration ? NPocoHelper.DB.ExecuteScalar<DateTime>("select max(" + fdCallDate + ") from " + sourceTable) : DateTime.Now.AddDays(-Setting.CutOffDays);
             // The range is inclusive at both ends. From 1 Jan to 10 Jan 12:00, totalDays is 9 and
             // days 0..9 (10 days) are processed.
-            int totalDays = (maxDateTime - minCallDate).Days;
+            int totalDays = (maxDateTime.Date - minCallDate.Date).Days;
             DateTime processStartTime = DateTime.Now;
             if (Setting.ParallelProcessingEnabled)
             {
@@ -368,6 +368,7 @@ namespace Unique.Framework.CallRecord
         {
             using (var x = db.GetTransaction())
             {
+                bool archiveExisted = true;
                 try
                 {
                     int batchRowUpdateCount = 0;
@@ -379,13 +380,19 @@ namespace Unique.Framework.CallRecord
                     }
                     while (batchRowUpdateCount > 0);
                     // The file is committed before the transaction completes. If moving or zipping
-                    // throws, the deletes roll back and the partial file is removed.
+                    // throws, the deletes roll back and the partial and archive files are removed.
+                    archiveExisted = File.Exists(ArchiveZipFilePath(callRecordDay)) || File.Exists(ArchiveTextFilePath(callRecordDay));
                     CommitFile(partialFilePath, callRecordDay);
                     x.Complete();
                 }
                 catch (Exception ex)
                 {
                     DeleteFileIfPresent(partialFilePath);
+                    if (!archiveExisted)
+                    {
+                        DeleteFileIfPresent(ArchiveTextFilePath(callRecordDay));
+                        DeleteFileIfPresent(ArchiveZipFilePath(callRecordDay));
+                    }
                     throw ex;
                 }
             }
@@ -404,7 +411,7 @@ namespace Unique.Framework.CallRecord
             DateTime hourAgo = DateTime.Now;
 
             // The pattern matches every partial file for the day whatever its random suffix.
-            foreach (var file in Directory.GetFiles(PartialFolderPath, FileName(day) + "*"))
+            foreach (var file in Directory.GetFiles(PartialFolderPath, FileName(day) + "_*"))
             {
                 // TimeSpan.Days <= 1 means the file was last written less than two whole days ago.
                 // Such a file counts as being in progress.
@@ -550,7 +557,7 @@ namespace Unique.Framework.CallRecord
         {
             // Stops once the elapsed hours exceed HoursPerIteration (default 10 stops at 11
             // hours), or when the process is shutting down.
-            return (DateTime.Now - processStartTime).Hours > Setting.HoursPerIteration || Unique.Meta.Process.DbCancel.ShuttingDown;
+            return (int)(DateTime.Now - processStartTime).TotalHours > Setting.HoursPerIteration || Unique.Meta.Process.DbCancel.ShuttingDown;
         }
 
         private List<string> GetColumnOrder()
