@@ -172,6 +172,9 @@ namespace Unique.Framework.Collect
                                 dtError.ImportRow(errorRow);
                                 ManageBulkInsert(process, pattern, dtError);
                             }
+                            UpdateLastProcessed(process, cnx);
+                            dtData.AcceptChanges();
+                            dtData.Rows.Clear();
                             return;
 
                         }
@@ -208,9 +211,9 @@ namespace Unique.Framework.Collect
                         if (handleFailure == true)
                         {
                             MatchDataSetViewModel dsData = process.Data;
-                            // Logging accepts only the pattern's own table. A one-row clone from
-                            // the split above that reaches here throws instead of logging.
-                            if(pattern.MatchDataTable != dtData)
+                            // Logging accepts the pattern's own table or a one-row clone from
+                            // the split above.
+                            if(pattern.MatchDataTable != dtData && dtData.Rows.Count != 1)
                             {
                                 throw new NotSupportedException("Error logging is only supported for the full match data table.");
                             }
