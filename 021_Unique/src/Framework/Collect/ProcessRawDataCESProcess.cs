@@ -71,6 +71,10 @@ namespace Unique.Framework.Collect
                 if (idx >= 0)
                 {
                     var task = LstTask[idx];
+                    if (task.IsFaulted)
+                    {
+                        LogHelper.UpdateMessage($"Raw data processing task for collect source {LstData[idx].CollectDTO.GUID} failed: {task.Exception}", DTO.Table.ServiceManagerLogging.NotificationLevel.Minimal);
+                    }
                     task.Dispose();
                     LstTask.RemoveAt(idx);
                     var data = LstData[idx];
