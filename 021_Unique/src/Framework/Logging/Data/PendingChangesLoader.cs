@@ -161,6 +161,7 @@ namespace Unique.Framework.Logging.Data
             // here. HasChild keeps them from being added twice.
             m_loadedRecord = new HashSet<Guid>();
             LoadDirectReferences(rootGUID, tableName);
+            m_loadedRecord = new HashSet<Guid>();
             LoadForRecordGUID(rootGUID, tableName, false, null);
 
             LoadChildData(m_returnModel);
