@@ -20,6 +20,11 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
         /// </summary>
         int m_posGuid = 0;
 
+        /// <summary>
+        /// Index of the start date parameter, recorded by ConfigureBuilder.
+        /// </summary>
+        int m_posStartDate = 0;
+
         public ClearNotificationCommand() : base() { }
         public ClearNotificationCommand(ArgsBaseDataCommand e) : base(e) { }
         public ClearNotificationCommand(IConnectionManager cnx) : base(cnx) { }
@@ -42,7 +47,7 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
             sqlBuilder.AddSQLExpression(schema.FnPreventiveMaintenanceJobStatus(false), "=", (byte)1, DbType.Byte);
             sqlBuilder.AddCommaToSQLText();
             // DbType.Date sends only the date part of the current time.
-            sqlBuilder.AddSQLExpression(schema.FnPreventiveMaintenanceJobStartDate(false), "=", DateTime.Now, DbType.Date);
+            m_posStartDate = sqlBuilder.AddSQLExpression(schema.FnPreventiveMaintenanceJobStartDate(false), "=", DateTime.Now, DbType.Date).Value;
 
             sqlBuilder.AddWhereClause();
             // The parameter index is recorded so ClearNotification can set the job GUID on every
@@ -59,6 +64,7 @@ namespace Unique.Framework.PreventiveMaintenanceJob.Data
         public int ClearNotification(Guid jobGuid)
         {
             m_dbCommand.Parameters[m_posGuid].Value = jobGuid;
+            m_dbCommand.Parameters[m_posStartDate].Value = DateTime.Now;
             return DAOManager.ExecutionManager.ExecuteNonQuery(m_dbCommand);
         }
     }
