@@ -230,7 +230,7 @@ namespace Unique.Framework.Scheduling.Model
         public static byte TranslateRecurrenceRate(string rate)
         {
             var result = ConvHelper.TryInteger((object)rate, 1);
-            return (byte)Math.Max(result, 1);
+            return (byte)Math.Min(Math.Max(result, 1), byte.MaxValue);
         }
 
         /// <summary>
