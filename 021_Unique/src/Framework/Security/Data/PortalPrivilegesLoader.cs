@@ -120,7 +120,7 @@ public class PortalPrivilegesLoader : Unique.Utilities.BaseClass.DisposableBase
         {
             throw new AccountDisabled();
         }
-        Load(userModel, dtoValue, false, String.IsNullOrEmpty(password));
+        Load(userModel, dtoValue, false, true);
         return userModel;
     }
 
@@ -244,6 +244,7 @@ public class PortalPrivilegesLoader : Unique.Utilities.BaseClass.DisposableBase
 
                 dtoValue.Subscriber = subscriberDTO;
                 dtoValue.Lookup = GetUserLookup(subscriberDTO, true);
+                UpdateLookupDTO(subscriberDTO, dtoValue.Lookup, true);
 
                 CmdUpdateLookup.Update(dtoValue.Lookup);
             }
