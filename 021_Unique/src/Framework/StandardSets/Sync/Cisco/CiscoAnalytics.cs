@@ -84,7 +84,7 @@ namespace Unique.Framework.StandardSets.Sync.Cisco
             {
                 // Several instances are summed, then averaged by integer division. For example,
                 // 900 ticks over 3 instances gives 300 per instance, and any remainder is dropped.
-                TimeSpan totalTimeSpan = new TimeSpan(process.Sum(t => t.Timer.ElapsedTicks));
+                TimeSpan totalTimeSpan = new TimeSpan(process.Sum(t => t.Timer.Elapsed.Ticks));
                 long averageTimeTicks = totalTimeSpan.Ticks / instanceCount;
                 TimeSpan averageTimeSpan = new TimeSpan(averageTimeTicks);
                 processTimes = $"Total time (hh:mm:sec) = {totalTimeSpan.ToString(formatString)}, Total Instances = {instanceCount}, Average time per instance = {averageTimeSpan.ToString(formatString)}";
