@@ -34,7 +34,7 @@ namespace Unique.Framework.StandardSets.Sync.Cisco
         private static void AppendWithCommaAsNeeded(string itemId, string itemValue, StringBuilder sb)
         {
             // Skips empty values. A comma is added only when text was already written.
-            if (itemValue != string.Empty)
+            if (!string.IsNullOrEmpty(itemValue))
             {
                 if (sb.ToString() != string.Empty)
                 {
