@@ -231,7 +231,7 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
       }
 
       cb.AddRawSQLText(sch.Interface911.FnLastDateTime(false));
-      cb.AddRawSQLText(" = '" + DateTime.Now.ToString());
+      cb.AddRawSQLText(" = '" + DateTime.Now.ToString("s", System.Globalization.CultureInfo.InvariantCulture));
 
       cb.AddRawSQLText("' WHERE ");
 
@@ -277,7 +277,7 @@ namespace Unique.Framework.SystemSetting.Data.Interface911
       }
       if (help.Format911 == Format911.NENA)
       {
-        if (!help.NENAFormat.HasValue) { errmsg = sch.Interface911.FnExtensionLength(false); RaiseException = true; }
+        if (!help.NENAFormat.HasValue) { errmsg = "NENA Format"; RaiseException = true; }
         if (!help.InitializeorChange.HasValue) { errmsg = sch.Interface911.FnInitializeorChange(false); RaiseException = true; }
       }
 
