@@ -300,12 +300,12 @@ namespace Unique.Framework.TdmToVoip
             // methods exists because DoNewAs5300Dictionary added all enum names for the group.
             existingDirectory.UserDirectoryNumber.Value = assocItems.GetValue(existingDirectory.UserDirectoryNumber.Value
                 , Directory_Number.User_Name_Directory_Number.ToString()
-                , dict[Directory_Number.User_Name_Directory_Number.ToString()].ToString()
+                , Convert.ToString(dict[Directory_Number.User_Name_Directory_Number.ToString()])
                 , overwriteFields);
 
             existingDirectory.Aliases.Value = assocItems.GetValue(existingDirectory.Aliases.Value
                 , Directory_Number.Alias.ToString()
-                , dict[Directory_Number.Alias.ToString()].ToString()
+                , Convert.ToString(dict[Directory_Number.Alias.ToString()])
                 , overwriteFields);
 
             // Voip_User and meetme pin should never come from the data provided to be applied to the Existing set 
@@ -320,7 +320,7 @@ namespace Unique.Framework.TdmToVoip
             // The service set is applied only to new sets.
             serviceSet.ServiceTemplate.Value = assocItems.GetValue(serviceSet.ServiceTemplate.Value
                 , Service_Set.Service_Set.ToString()
-                , dict[Service_Set.Service_Set.ToString()].ToString()
+                , Convert.ToString(dict[Service_Set.Service_Set.ToString()])
                 , overwriteFields);
         }
 
@@ -332,17 +332,17 @@ namespace Unique.Framework.TdmToVoip
 
             otherInformation.Status.Value = assocItems.GetValue(otherInformation.Status.Value
                 , Other_Information.Status.ToString()
-                , dict[Other_Information.Status.ToString()].ToString()
+                , Convert.ToString(dict[Other_Information.Status.ToString()])
                 , overwriteFields);
 
             otherInformation.TimeZone.Value = assocItems.GetValue(otherInformation.TimeZone.Value
                 , Other_Information.Time_Zone.ToString()
-                , dict[Other_Information.Time_Zone.ToString()].ToString()
+                , Convert.ToString(dict[Other_Information.Time_Zone.ToString()])
                 , overwriteFields);
 
             otherInformation.Locale.Value = assocItems.GetValue(otherInformation.Locale.Value
                 , Other_Information.Locale.ToString()
-                , dict[Other_Information.Locale.ToString()].ToString()
+                , Convert.ToString(dict[Other_Information.Locale.ToString()])
                 , overwriteFields);
         }
 
@@ -354,12 +354,12 @@ namespace Unique.Framework.TdmToVoip
 
             location.LocationName.Value = assocItems.GetValue(location.LocationName.Value
                 , Location.Location.ToString()
-                , dict[Location.Location.ToString()].ToString()
+                , Convert.ToString(dict[Location.Location.ToString()])
                 , overwriteFields);
 
             location.LocationDescription.Value = assocItems.GetValue(location.LocationDescription.Value
                 , Location.Location_Description.ToString()
-                , dict[Location.Location_Description.ToString()].ToString()
+                , Convert.ToString(dict[Location.Location_Description.ToString()])
                 , overwriteFields);
         }
 
@@ -371,12 +371,12 @@ namespace Unique.Framework.TdmToVoip
 
             chargeInfo.PrivateChargeId.Value = assocItems.GetValue(chargeInfo.PrivateChargeId.Value
                 , Charge_Information.Private_Charge_Id.ToString()
-                , dict[Charge_Information.Private_Charge_Id.ToString()].ToString()
+                , Convert.ToString(dict[Charge_Information.Private_Charge_Id.ToString()])
                 , overwriteFields);
 
             chargeInfo.PublicChargeId.Value = assocItems.GetValue(chargeInfo.PublicChargeId.Value
                 , Charge_Information.Public_Charge_Id.ToString()
-                , dict[Charge_Information.Public_Charge_Id.ToString()].ToString()
+                , Convert.ToString(dict[Charge_Information.Public_Charge_Id.ToString()])
                 , overwriteFields);
         }
 
@@ -388,12 +388,12 @@ namespace Unique.Framework.TdmToVoip
 
             classOfService.Cos.Value = assocItems.GetValue(classOfService.Cos.Value
                 , Class_Of_Service.Class_of_Service.ToString()
-                , dict[Class_Of_Service.Class_of_Service.ToString()].ToString()
+                , Convert.ToString(dict[Class_Of_Service.Class_of_Service.ToString()])
                 , overwriteFields);
 
             classOfService.RedirectCos.Value = assocItems.GetValue(classOfService.RedirectCos.Value
                 , Class_Of_Service.Redirect_Class_of_Service.ToString()
-                , dict[Class_Of_Service.Redirect_Class_of_Service.ToString()].ToString()
+                , Convert.ToString(dict[Class_Of_Service.Redirect_Class_of_Service.ToString()])
                 , overwriteFields);
         }
 
@@ -405,42 +405,42 @@ namespace Unique.Framework.TdmToVoip
 
             personalInformation.FirstName.Value = assocItems.GetValue(personalInformation.FirstName.Value
                 , Personal_Information.First_Name.ToString()
-                , dict[Personal_Information.First_Name.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.First_Name.ToString()])
                 , overwriteFields);
 
             personalInformation.LastName.Value = assocItems.GetValue(personalInformation.LastName.Value
                 , Personal_Information.Last_Name.ToString()
-                , dict[Personal_Information.Last_Name.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Last_Name.ToString()])
                 , overwriteFields);
 
             personalInformation.EMailAddress.Value = assocItems.GetValue(personalInformation.EMailAddress.Value
                 , Personal_Information.Email_Address.ToString()
-                , dict[Personal_Information.Email_Address.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Email_Address.ToString()])
                 , overwriteFields);
 
             personalInformation.BusinessPhone.Value = assocItems.GetValue(personalInformation.BusinessPhone.Value
                 , Personal_Information.Business_Phone.ToString()
-                , dict[Personal_Information.Business_Phone.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Business_Phone.ToString()])
                 , overwriteFields);
 
             personalInformation.HomePhone.Value = assocItems.GetValue(personalInformation.HomePhone.Value
                 , Personal_Information.Home_Phone.ToString()
-                , dict[Personal_Information.Home_Phone.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Home_Phone.ToString()])
                 , overwriteFields);
 
             personalInformation.CellPhone.Value = assocItems.GetValue(personalInformation.CellPhone.Value
                 , Personal_Information.Cell_Phone.ToString()
-                , dict[Personal_Information.Cell_Phone.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Cell_Phone.ToString()])
                 , overwriteFields);
 
             personalInformation.Pager.Value = assocItems.GetValue(personalInformation.Pager.Value
                 , Personal_Information.Pager.ToString()
-                , dict[Personal_Information.Pager.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Pager.ToString()])
                 , overwriteFields);
 
             personalInformation.Fax.Value = assocItems.GetValue(personalInformation.Fax.Value
                 , Personal_Information.Fax.ToString()
-                , dict[Personal_Information.Fax.ToString()].ToString()
+                , Convert.ToString(dict[Personal_Information.Fax.ToString()])
                 , overwriteFields);
         }
 
@@ -452,11 +452,11 @@ namespace Unique.Framework.TdmToVoip
 
             newDirectory.UserDirectoryNumber.Value = assocItems.GetValue(newDirectory.UserDirectoryNumber.Value
                 , Directory_Number.User_Name_Directory_Number.ToString() 
-                , dict[Directory_Number.User_Name_Directory_Number.ToString()].ToString()
+                , Convert.ToString(dict[Directory_Number.User_Name_Directory_Number.ToString()])
                 , overwriteFields);
             newDirectory.Aliases.Value = assocItems.GetValue(newDirectory.Aliases.Value
                 , Directory_Number.Alias.ToString()
-                , dict[Directory_Number.Alias.ToString()].ToString()
+                , Convert.ToString(dict[Directory_Number.Alias.ToString()])
                 , overwriteFields);
         }
     }
