@@ -176,7 +176,8 @@ namespace Unique.Framework.TdmToVoip
 			pe.LogInDb();
 
 			//add to the dual lists of Transferer and ErrorsAndWarnings
-			transferer.ErrorsAndWarnings.Add(pe);
+			if (!transferer.ErrorsAndWarnings.Contains(pe))
+				transferer.ErrorsAndWarnings.Add(pe);
 
 			// usually error logged are fatal, but some are warnings, in which case the conversion can go forward
 			return pe.WarningOnly;
