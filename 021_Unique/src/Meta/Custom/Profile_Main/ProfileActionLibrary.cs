@@ -563,18 +563,21 @@ namespace Unique.Meta.Custom.Profile_Main
 
             ConcurrentDictionary<string, ActionMetadata> actionCache = MetadataCache.Instance.ActionCache;
             CairsSqlServerDB CairsSqlServerDB = new CairsSqlServerDB();
+            string tempTable = "actiontemp_" + Guid.NewGuid().ToString("N");
             Sql createTable = Sql.Builder
             .Append("");
-            // The table must not exist on entry. The drop at the end restores that state for the
-            // next call.
-            createTable.Append("create table actiontemp(Action varchar(max))");
+            // Each call creates its own table. The drop at the end removes it even if a later
+            // statement fails.
+            createTable.Append("create table " + tempTable + "(Action varchar(max))");
             CairsSqlServerDB.Execute(createTable);
 
+            try
+            {
             foreach (KeyValuePair<string, ActionMetadata> kvp in actionCache)
             {
                 Sql insertTable = Sql.Builder
                .Append("");
-                insertTable.Append("insert into actiontemp (Action)");
+                insertTable.Append("insert into " + tempTable + " (Action)");
                 // Each cached action adds eight keys, one per basic action. Empty keys are
                 // filtered out by the insert below.
                 insertTable.Append("values (@0), (@1), (@2), (@3), (@4), (@5), (@6), (@7)",
@@ -598,7 +601,7 @@ namespace Unique.Meta.Custom.Profile_Main
             // rows are never touched.
             Query.Append("insert into ProfileActionAssoc(ProfileGUID, ActionKey, Enabled, Visible)");
             Query.Append("select @0, Action, @1, @2", profileGUID, 0, 0);
-            Query.Append("from actiontemp");
+            Query.Append("from " + tempTable);
             Query.Append("where action != '' and action not in (");
             Query.Append("select ActionKey");
             Query.Append("from ProfileActionAssoc");
@@ -606,9 +609,13 @@ namespace Unique.Meta.Custom.Profile_Main
 
             CairsSqlServerDB.Execute(Query);
 
+            }
+            finally
+            {
             Sql dropTable = Sql.Builder
-                .Append("drop table actiontemp");
+                .Append("drop table " + tempTable);
             CairsSqlServerDB.Execute(dropTable);
+            }
         }
         private static int FindMenuCount(string profileGUID)
         {
@@ -806,7 +813,7 @@ namespace Unique.Meta.Custom.Profile_Main
         }
 
         /// <summary>
-        /// Only the staged Enabled edit for each affected menu row is deleted.
+        /// The staged Enabled and Visible edits for each affected menu row are deleted.
         /// </summary>
         public static void UndoMenusEnable(GivenMenuPack givenMenuPack, UserPrivileges userPriv)
         {
@@ -819,6 +826,8 @@ namespace Unique.Meta.Custom.Profile_Main
                 recordInfo.FieldName = "Enabled";
                 recordInfo.RecordGuid = menuPermission.GUID.ToString();
                 recordInfo.SchemaKey = "ProfileMenuAssoc";
+                SingleRecordEdit.DeleteSinglePendingEdit(recordInfo, userPriv.UserGUID);
+                recordInfo.FieldName = "Visible";
                 SingleRecordEdit.DeleteSinglePendingEdit(recordInfo, userPriv.UserGUID);
             }
             return;
