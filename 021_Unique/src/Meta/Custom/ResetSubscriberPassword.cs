@@ -28,6 +28,12 @@ namespace Unique.Meta.Custom
                 Encrypt encrypt = new Encrypt();
 
                 var subscriber = CairsSqlServerDB.Record<SubscriberMain>.SingleOrDefault(" WHERE GUID = @0 ", args.RecordGuid);
+                if (subscriber == null)
+                {
+                    args.Message = "Subscriber not found.";
+                    args.Status = CommandStatus.Error;
+                    return args;
+                }
                 subscriber.Password_Reset = true;
                 subscriber.Password = encrypt.EncryptText(password, subscriber.User_Name);
 
