@@ -96,8 +96,7 @@ namespace Unique.Meta.DBSchema
         }
 
         /// <summary>
-        /// The definition's MaxLength is always 50. The requested MaxLength only affects the SQL
-        /// type.
+        /// The definition's MaxLength is the requested MaxLength, which also sets the SQL type.
         /// </summary>
         private FieldDefinition CreateCustomField()
         {
@@ -106,7 +105,7 @@ namespace Unique.Meta.DBSchema
                 Name = _FieldProps.FieldName,
                 DataType = _FieldProps.DataType,
                 Caption = _FieldProps.CustomFieldName,
-                MaxLength = 50,
+                MaxLength = _FieldProps.MaxLength,
                 CanEdit = true,
 
             };
