@@ -126,7 +126,7 @@ namespace Unique.Meta.DBSchema
         private void RemoveColumnFromCache()
         {
             var schema = MetadataCache.Instance.FetchSchemaFromCache(_TableName);
-            for (int i = schema.FieldList.Count - 1; i > 0; i--)
+            for (int i = schema.FieldList.Count - 1; i >= 0; i--)
             {
                 if (schema.FieldList[i].Name.Equals(_FieldName))
                 {
