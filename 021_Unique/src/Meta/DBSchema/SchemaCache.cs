@@ -27,15 +27,16 @@ namespace Unique.Meta.DBSchema
         }
 
         /// <summary>
-        /// The first request for a key fetches and stores the result. A null result is stored too
-        /// and returned on later calls.
+        /// The first request for a key fetches and stores the result. A null result is not stored,
+        /// so a later call fetches again.
         /// </summary>
         public RootDefinition GetSchema(string key)
         {
             if (!m_dictSchema.TryGetValue(key, out RootDefinition rootDef))
             {
                 rootDef = MetadataCache.Instance.FetchSchemaFromCache(key);
-                m_dictSchema.Add(key, rootDef);
+                if (rootDef != null)
+                    m_dictSchema.Add(key, rootDef);
             }
 
             return rootDef;
@@ -117,9 +118,8 @@ namespace Unique.Meta.DBSchema
         }
 
         /// <summary>
-        /// This counter advances for every cached schema, while AddJoinsForSchema counts only
-        /// schemas with a GUID field. The aliases therefore match only when every cached schema has
-        /// a GUID field.
+        /// This counter advances only for cached schemas with a GUID field, as AddJoinsForSchema
+        /// does, so the aliases match the joins.
         /// </summary>
         public void AddDeleteRefSearch(ICommandBuilder sqlBuilder)
         {
@@ -127,6 +127,9 @@ namespace Unique.Meta.DBSchema
             int counter = 0;
             foreach (KeyValuePair<string, RootDefinition> kvp in m_dictSchema)
             {
+                if (!kvp.Value.GetFieldLookup().ContainsKey("GUID"))
+                    continue;
+
                 sg.Items.Add(Unique.Utilities.Search.Item.NewIsNullSearch(string.Format("dri{0}.{1}", counter, "DeleteRefGUID"), false));
                 counter++;
             }
