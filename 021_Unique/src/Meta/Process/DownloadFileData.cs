@@ -33,7 +33,7 @@ namespace Unique.Meta.Process
             // Zero means not set yet, so the setting is read once per download.
             if (BlockSize == 0)
             {
-                BlockSize = LoadSetting.UploadFileBlockSize();
+                BlockSize = System.Math.Min(System.Math.Max(LoadSetting.UploadFileBlockSize(), mc_minBlockSize), mc_maxBlockSize);
             }
         }
     }
