@@ -51,6 +51,8 @@ namespace Unique.Meta.RecordSystem
 
         protected UserPrivileges _UserPrivs { get; set; }
 
+        private bool _WritingErrorStatus;
+
         protected BaseRecordMove(Guid refGuid, bool isARestoreOperation, UserPrivileges userPrivs)
         {
             _IsARestoreOperation = isARestoreOperation;
@@ -384,12 +386,23 @@ namespace Unique.Meta.RecordSystem
                 // On failure the transaction is aborted, the error status and message are written
                 // to DeleteRef in the move-from database, and a wrapped exception is thrown.
                 _DB.AbortTransaction();
-                Dictionary<string, string> updateItems = new Dictionary<string, string>
+                if (!_WritingErrorStatus)
                 {
-                    { "DeleteStatus", $"{(byte)DeleteStatus.Error}" },
-                    { "Message", ex.Message }
-                };
-                UpdateDeleteRef(updateItems);
+                    Dictionary<string, string> updateItems = new Dictionary<string, string>
+                    {
+                        { "DeleteStatus", $"{(byte)DeleteStatus.Error}" },
+                        { "Message", ex.Message }
+                    };
+                    _WritingErrorStatus = true;
+                    try
+                    {
+                        UpdateDeleteRef(updateItems);
+                    }
+                    finally
+                    {
+                        _WritingErrorStatus = false;
+                    }
+                }
                 throw new UniqueException("There was an issue Deleting this record. " + ex.Message);
             }
         }
