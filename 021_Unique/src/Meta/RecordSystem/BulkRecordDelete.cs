@@ -109,6 +109,9 @@ namespace Unique.Meta.RecordSystem
                 _DeleteTotals.AffectedRecords[table.Key][false] += table.Value[false];
                 _DeleteTotals.AffectedRecords[table.Key][true] += table.Value[true];
             }
+
+            _DeleteTotals.MissingPermissions.UnionWith(deleteDetails.MissingPermissions);
+            _DeleteTotals.UserHasPermission = _DeleteTotals.MissingPermissions.Count == 0;
         }
     }
 }
