@@ -174,6 +174,7 @@ namespace Unique.Meta.RecordSystem
                     {
                         // A failure does not stop the loop. The message is stored in CellError on
                         // the pending row, and the remaining updates still run.
+                        query.Change.CellError = ex.Message;
                         AddCellError(query.Change,ex.Message);
                     }
                 }
@@ -190,12 +191,9 @@ namespace Unique.Meta.RecordSystem
         {
             if (change.SystemBulkEditGUID != Guid.Empty)
             {
-                // For a bulk edit, one delete removes every pending row carrying that bulk-edit
-                // GUID. The hash keeps it to a single query however many changes share the GUID.
-                if (BulkChangeHash.Add(change.SystemBulkEditGUID))
-                {
-                    CleanUpQueries.Add(Sql.Builder.Append(" DELETE SystemPendingEdit WHERE SystemBulkEditGUID = @0 ", change.SystemBulkEditGUID));
-                }
+                // For a bulk edit, each delete removes only the pending row of that bulk edit for
+                // this record and field, so failed or unsaved edits of the same bulk edit stay.
+                CleanUpQueries.Add(Sql.Builder.Append(" DELETE FROM SystemPendingEdit WHERE SystemBulkEditGUID = @0 AND SystemRecordReferenceGUID = @1 AND FieldName = @2 ", change.SystemBulkEditGUID, change.SystemRecordReferenceGUID, change.FieldName));
             }
             else
             {
@@ -229,6 +227,10 @@ namespace Unique.Meta.RecordSystem
         {
             foreach (RecordChange change in RecordChanges)
             {
+                if (!string.IsNullOrEmpty(change.CellError))
+                {
+                    continue;
+                }
                 BaseRecord.AddFieldCaptions(change.SchemaKey, _Fields);
                 // Each change gets its own SystemDataChange header, even when several changes
                 // share a record.
