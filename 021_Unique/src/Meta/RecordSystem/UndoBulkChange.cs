@@ -43,7 +43,9 @@ namespace Unique.Meta.RecordSystem
       _Changes = DatabaseCalls.GenericFetch<MetaChange>(query,
         false);
       // The first change supplies field and record type for all of them. With no matching rows,
-      // indexing the empty list throws.
+      // there is nothing to undo.
+      if (_Changes == null || _Changes.Count == 0)
+        return new FilterChanges();
       _BulkRecord = GetNewBulkRecord(_Changes[0], _Changes.Count);
       FilterChanges filterChanges = new FilterChanges();
       foreach (MetaChange change in _Changes)
