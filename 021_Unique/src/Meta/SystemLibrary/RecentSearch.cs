@@ -40,8 +40,8 @@ namespace Unique.Meta.SystemLibrary
         /// <param name="userGuid">GUID of user who is doing the search</param>
         public void SaveRecentSearch(Guid userGuid)
         {
-            // With no items or groups the SearchText filter is left out, so any row already stored
-            // for this user and key counts as a match and only its date is refreshed.
+            // With no items or groups only a stored empty search for this user and key counts as
+            // a match, and only its date is refreshed.
             var querySimilarSearch = GetRecentQuery(userGuid);
             // If several rows match, only the first one returned is refreshed.
             var recentSearch = QueryBuilderSearch.FirstOrDefault(querySimilarSearch);
@@ -67,6 +67,7 @@ namespace Unique.Meta.SystemLibrary
             // FillAdvancedSearch serializes with the same settings, because any difference in
             // property order or formatting creates a new row.
             if (_Search.Items.Count > 0 || _Search.Groups.Count > 0) { query.Append(" AND SearchText = @0 ", JsonConvert.SerializeObject(_Search)); }
+            else { query.Append(" AND (Search_Name IS NULL OR Search_Name = '') "); }
             return query;
         }
 
