@@ -180,6 +180,7 @@ namespace Unique.NetworkTools.SSHConsole
         public void Connect()
         {
             // Each call builds a new client from the current properties.
+            ReleaseClient();
             _client = new Renci.SshNet.SshClient(SetupConnectionInfo(HostName, Port, User, Password, SSHAuthenticationMethod));
             _client.Connect();
             // Attached after Connect, so handshake errors surface as exceptions from Connect.
@@ -197,10 +198,19 @@ namespace Unique.NetworkTools.SSHConsole
             if(string.IsNullOrEmpty(HostName)) throw new Exception("SSH Connection username is required.");
             if(string.IsNullOrEmpty(Password)) throw new Exception("SSH Connection password is required.");
 
+            ReleaseClient();
             _client = new Renci.SshNet.SshClient(SetupConnectionInfo(HostName, Port, User, Password, SSHAuthenticationMethod));
             _client.Connect();
             _client.Disconnect();
             return true;
+        }
+
+        private void ReleaseClient()
+        {
+            _shellStream?.Dispose();
+            _shellStream = null;
+            _client?.Dispose();
+            _client = null;
         }
 
         /// <summary>
@@ -306,7 +316,8 @@ namespace Unique.NetworkTools.SSHConsole
 
         public void StreamError(object sender, ExceptionEventArgs e)
         {
-            if (!_client.IsConnected)
+            LastError = e.Exception?.Message;
+            if (_client != null && !_client.IsConnected)
             {
             }
         }
