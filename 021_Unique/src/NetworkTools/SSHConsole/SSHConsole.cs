@@ -14,10 +14,9 @@ namespace Unique.NetworkTools.SSHConsole
         public StringBuilder Buffer { get; private set; }
 
         /// <summary>
-        /// Static, so every SSHConsole shares one client. Creating a new console replaces the
-        /// client the others use.
+        /// Each SSHConsole holds its own client.
         /// </summary>
-        static SSHClient _sshClient;
+        SSHClient _sshClient;
 
 
         public SSHConsole(ModelState modelState)
@@ -62,13 +61,13 @@ namespace Unique.NetworkTools.SSHConsole
         {
             string result = ClientShellDataEventArgs.ArgsToString(e);
             
-            // Past 1028 characters the buffer stops growing: the new chunk overwrites the same
-            // number of characters at the end. At length 1100 with a 20-character chunk,
-            // characters 1080 to 1099 are replaced and the length stays 1100.
+            // Past 1028 characters the buffer stops growing: the oldest characters are dropped to
+            // make room for the new chunk. At length 1100 with a 20-character chunk,
+            // characters 0 to 19 are removed and the length stays 1100.
             if (Buffer.Length > 1028)
             {
-                int startIndex = Buffer.Length - result.Length;
-                Buffer.Remove(startIndex, result.Length);
+                int removeCount = Math.Min(result.Length, Buffer.Length);
+                Buffer.Remove(0, removeCount);
                 Buffer.Append(result);
             }
             else
@@ -84,7 +83,15 @@ namespace Unique.NetworkTools.SSHConsole
 
         public void Dispose()
         {
-            // Clears the static client reference shared by all instances.
+            // Unsubscribes, closes the connection and clears this instance's client reference.
+            if (_sshClient != null)
+            {
+                _sshClient._receivedData -= DataReceived;
+                if (_sshClient.Connected)
+                {
+                    _sshClient.Disconnect();
+                }
+            }
             _sshClient = null;
         }
     }
