@@ -87,7 +87,7 @@ namespace Unique.Snare.Record.Container
         }
 
         protected ParentMismatchException(System.Runtime.Serialization.SerializationInfo info, System.Runtime.Serialization.StreamingContext context)
-            : base() { ; }
+            : base(info, context) { ; }
     }
 
     /// <summary>
@@ -115,6 +115,6 @@ namespace Unique.Snare.Record.Container
         }
 
         protected ValueAlreadySetException(System.Runtime.Serialization.SerializationInfo info, System.Runtime.Serialization.StreamingContext context)
-            : base() { ; }
+            : base(info, context) { ; }
     }
 }
