@@ -112,6 +112,22 @@ namespace Unique.SwitchAPI.Avaya
                     _client.Disconnect();
                 }
             }
+            ReleaseClient();
+        }
+
+        private void ReleaseClient()
+        {
+            if (_shellStream != null)
+            {
+                _shellStream.DataReceived -= _shellStream_DataReceived;
+                _shellStream.Dispose();
+                _shellStream = null;
+            }
+            if (_client != null)
+            {
+                _client.Dispose();
+                _client = null;
+            }
         }
 
         public bool Connected
@@ -122,9 +138,9 @@ namespace Unique.SwitchAPI.Avaya
                 // both must hold.
                 if (NeedToConnectThroughTeleboss)
                 {
-                    return (TelebossConnected && _client.IsConnected);
+                    return (TelebossConnected && _client != null && _client.IsConnected);
                 }
-                return _client.IsConnected;
+                return _client != null && _client.IsConnected;
             }
         }
 
@@ -134,6 +150,7 @@ namespace Unique.SwitchAPI.Avaya
         public bool Connect()
         {
             // Connect way through teleboss and send command to get into the switch with the SECUREDui
+            ReleaseClient();
             if (NeedToConnectThroughTeleboss)
                 ConnectThroughTeleboss();
             // Connect directly to the switch. Direct to switch using shell stream doesn't seem to need expect, just write commands
