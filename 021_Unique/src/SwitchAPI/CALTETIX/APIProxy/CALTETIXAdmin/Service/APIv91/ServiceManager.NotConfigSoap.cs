@@ -77,6 +77,7 @@ namespace Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv91
             ret = new List<string>();
 
             getConfigIdsRequest request = new getConfigIdsRequest();
+            LinkAdminSession(request);
             request.configObjectType = this.ConfigObjectType;
 
 

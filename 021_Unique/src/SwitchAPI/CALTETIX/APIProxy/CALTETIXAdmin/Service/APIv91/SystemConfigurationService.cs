@@ -218,7 +218,7 @@ namespace Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIv91 {
     [System.Diagnostics.DebuggerStepThroughAttribute()]
     [System.ComponentModel.DesignerCategoryAttribute("code")]
     [System.Xml.Serialization.XmlTypeAttribute(AnonymousType=true, Namespace="http://admin.spherecom.com/")]
-    public class getConfigIdsRequest {
+    public class getConfigIdsRequest : APIBase.IAdminSessionRequest {
         
         private Unique.SwitchAPI.CALTETIX.APIProxy.CALTETIXAdmin.Service.APIBase.ConfigObjectType configObjectTypeField;
         
