@@ -64,7 +64,7 @@ namespace Unique.SwitchAPI.CALTETIX.Query
 			sqlBuilder.AddAndClause();
 			// The cutoff is the local time when the command is built. DoLoad builds a new query on
 			// each call.
-			sqlBuilder.AddSQLValueOrNullExpression(schema.PendingSync.FnScheduleDateandTime(true), "<=", DateTime.Now, DbType.Date);
+			sqlBuilder.AddSQLValueOrNullExpression(schema.PendingSync.FnScheduleDateandTime(true), "<=", DateTime.Now, DbType.DateTime);
 			sqlBuilder.AddAndClause();
 			// Restricting to StandardSetDevice requests makes the sync record GUID a standard set
 			// device GUID, which the association join depends on.
