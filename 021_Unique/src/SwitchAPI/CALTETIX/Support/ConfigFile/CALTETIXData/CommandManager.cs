@@ -137,6 +137,7 @@ namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile.CALTETIXData
 			ObjectHelper.DestroyObject(ref StandardSetAssocFromCALTETIXStation);
 			ObjectHelper.DestroyObject(ref CALTETIXAddressAssocFromStandardDirectory);
 			ObjectHelper.DestroyObject(ref SwitchLineParameter);
+			ObjectHelper.DestroyObject(ref Connection);
 		}
 	}
 
