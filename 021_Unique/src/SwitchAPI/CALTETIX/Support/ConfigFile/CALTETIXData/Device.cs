@@ -84,10 +84,10 @@ namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile.CALTETIXData
 		{
 			DataSourceHelper.FillAttributeData(attributeData, tablesToLoad, this);
 			DataSourceHelper.FillAttributeData(attributeData, tablesToLoad, StationDTOList);
-			// SwitchDTO and LanDTO are used without a null check. Fill only a device obtained
+			// SwitchDTO is used without a null check. Fill only a device obtained
 			// through Load.
 			SwitchDTO.FillAttributeData(attributeData, tablesToLoad);
-			LanDTO.FillAttributeData(attributeData, tablesToLoad);
+			if (LanDTO != null) LanDTO.FillAttributeData(attributeData, tablesToLoad);
 		}
 
 		public void FillSectionData(SectionData sectionData, TableCollection tablesToLoad)
@@ -95,7 +95,7 @@ namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile.CALTETIXData
 			DataSourceHelper.FillSectionData(sectionData, tablesToLoad, this);
 			DataSourceHelper.FillSectionData(sectionData, tablesToLoad, StationDTOList);
 			SwitchDTO.FillSectionData(sectionData, tablesToLoad);
-			LanDTO.FillSectionData(sectionData, tablesToLoad);
+			if (LanDTO != null) LanDTO.FillSectionData(sectionData, tablesToLoad);
 		}
 		#endregion
 	}
