@@ -344,7 +344,7 @@ namespace Unique.SwitchAPI.CALTETIX.Support.ConfigFile.CALTETIXData
 					data = dataResult.Value;
 				
 				// get the name of the chosen enum value
-				string name = Enum.GetName(typeof(T), data);
+				string name = Enum.GetName(typeof(T), data)?.RemoveUnderscoresFromText();
 
 				return name;
 			}
