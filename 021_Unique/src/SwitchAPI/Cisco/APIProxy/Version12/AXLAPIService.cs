@@ -124,7 +124,7 @@ namespace Unique.SwitchAPI.Cisco.APIProxy.Version12 {
         }
         
         [SoapHeaderAttribute("Credentials")]
-        [SoapDocumentMethodAttribute("http://www.cisco.com/AXL/API/6.0/listAarGroup", RequestNamespace="http://www.cisco.com/AXL/API/6.0", ResponseNamespace="http://www.cisco.com/AXL/API/6.0")]
+        [SoapDocumentMethodAttribute("http://www.cisco.com/AXL/API/12.0/listAarGroup", RequestNamespace="http://www.cisco.com/AXL/API/12.0", ResponseNamespace="http://www.cisco.com/AXL/API/12.0")]
         [return: System.Xml.Serialization.XmlElementAttribute("return")]
         public ListAarGroupRes listAarGroup(ListAarGroupReq listAarGroup1) {
             object[] results = this.Invoke("listAarGroup", new object[] {
