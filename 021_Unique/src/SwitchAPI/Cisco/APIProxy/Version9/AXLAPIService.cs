@@ -373,8 +373,8 @@ namespace Unique.SwitchAPI.Cisco.APIProxy.Version9
         }
 
         [System.Web.Services.Protocols.SoapDocumentMethodAttribute("CUCM:DB ver=9.0 listMobilityProfile", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Bare)]
-        [return: System.Xml.Serialization.XmlElementAttribute("listMobilityProfileResponse", Namespace="http://www.cisco.com/AXL/API/8.0")]
-        public ListMobilityProfileRes listMobilityProfile([System.Xml.Serialization.XmlElementAttribute("listMobilityProfile", Namespace="http://www.cisco.com/AXL/API/8.0")] ListMobilityProfileReq listMobilityProfile1) {
+        [return: System.Xml.Serialization.XmlElementAttribute("listMobilityProfileResponse", Namespace="http://www.cisco.com/AXL/API/9.0")]
+        public ListMobilityProfileRes listMobilityProfile([System.Xml.Serialization.XmlElementAttribute("listMobilityProfile", Namespace="http://www.cisco.com/AXL/API/9.0")] ListMobilityProfileReq listMobilityProfile1) {
             object[] results = this.Invoke("listMobilityProfile", new object[] {
                         listMobilityProfile1});
             return ((ListMobilityProfileRes)(results[0]));
