@@ -74,7 +74,7 @@ namespace Unique.SwitchAPI.Cisco
             }
             
             // Keyed by GUID; if the same GUID arrives again, the last name wins.
-            AddRecordToReverseLookupDictionary(switchGuid, modelOrTemplateName, modelOrTemplateGuid);
+            AddRecordToReverseLookupDictionary(switchGuid, modelOrTemplateName, templateOrModelDictionary[modelOrTemplateName]);
             
             return templateOrModelDictionary[modelOrTemplateName];
         }
@@ -101,6 +101,7 @@ namespace Unique.SwitchAPI.Cisco
         public void LoadAllExisting(Guid? switchGuid = null)
         {
             LookupDictionary = new Dictionary<Guid, Dictionary<string, Guid>>();
+            ReverseLookupDictionary = new Dictionary<Guid, Dictionary<Guid, string>>();
             List<T> templateOrModelList = LoadExistingRecordsInDb(switchGuid);
             foreach(T tidBit in templateOrModelList)
             {                
