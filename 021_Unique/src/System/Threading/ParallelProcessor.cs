@@ -61,6 +61,9 @@ namespace System.Threading
                     WaitHandle[] waitHandles = resetEvents;
 
                     WaitHandle.WaitAll(waitHandles);
+
+                    foreach (var resetEvent in resetEvents)
+                        resetEvent.Close();
                 }
             }
         }
@@ -92,6 +95,9 @@ namespace System.Threading
             WaitHandle[] waitHandles = resetEvents;
 
             WaitHandle.WaitAll(waitHandles);
+
+            foreach (var resetEvent in resetEvents)
+                resetEvent.Close();
         }
     }
 }
