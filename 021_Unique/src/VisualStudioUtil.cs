@@ -130,7 +130,7 @@ public class VisualStudioUtil
         {
             case OutputFormat.CSV:
                 // CSV quotes every token and separates tokens with a comma and a space.
-                return string.Format("\"{0}\"{1}", s, isLast ? "" : ", ");
+                return string.Format("\"{0}\"{1}", s.Replace("\"", "\"\""), isLast ? "" : ", ");
 
             case OutputFormat.TabDelimited:
                 return string.Format("{0}{1}", s, isLast ? "" : "\t");
