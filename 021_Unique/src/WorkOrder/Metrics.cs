@@ -362,15 +362,17 @@ namespace Unique.WorkOrder
 
                 // Setup TimeHold and Preset Them Equal to Work Center Activity Start Time
                 DateTime timeHold = activity.StartTime;
-                // The start day must have business hours and must not be a day off. Otherwise
-                // CalcTimeRangeDateTime returns null.
-                DateTime stopHold = CalcTimeRangeDateTime(timeHold, hoursHash, daysOff).CloseTime;
+                // If the start day has no business hours or is a day off, the next open day is
+                // used instead.
+                var startRange = CalcTimeRangeDateTime(timeHold, hoursHash, daysOff) ?? GetNextOpenTimeRange(timeHold, hoursHash, daysOff);
+                if (timeHold < startRange.OpenTime) timeHold = startRange.OpenTime;
+                DateTime stopHold = startRange.CloseTime;
 
                 // Walk the business hours day by day until the end time
                 while (stopHold < endTimeCalc)
                 {
                     // Add the difference in times
-                    totalDelta += (stopHold - timeHold);
+                    if (stopHold > timeHold) totalDelta += (stopHold - timeHold);
 
                     // Move the hold times ahead
                     var nextActiveTimeRange = GetNextOpenTimeRange(timeHold, hoursHash, daysOff);
@@ -380,7 +382,7 @@ namespace Unique.WorkOrder
 
                 // Leaving the loop means the end time is not after stopHold, so this adds the
                 // final partial day.
-                totalDelta += endTimeCalc - timeHold;
+                if (endTimeCalc > timeHold) totalDelta += endTimeCalc - timeHold;
 
                 return totalDelta;
             }
