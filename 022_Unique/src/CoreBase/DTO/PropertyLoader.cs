@@ -135,52 +135,52 @@ namespace Unique.CoreBase.DTO
 			else if (DTOProperty.PropertyType == typeof(Guid))
 				SetValue(newDTO, new Guid((string)value));
 			else if (DTOProperty.PropertyType == typeof(Guid?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? default(Guid) : new Guid((string)value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (Guid?)null : new Guid((string)value));
 
 			else if (DTOProperty.PropertyType == typeof(byte))
 				SetValue(newDTO, Convert.ToByte(value));
 			else if (DTOProperty.PropertyType == typeof(byte?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? (byte)0 : Convert.ToByte(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (byte?)null : Convert.ToByte(value));
 
 			else if (DTOProperty.PropertyType == typeof(Int16))
 				SetValue(newDTO, Convert.ToInt16(value));
 			else if (DTOProperty.PropertyType == typeof(Int16?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? (Int16)0 : Convert.ToInt16(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (Int16?)null : Convert.ToInt16(value));
 
 			else if (DTOProperty.PropertyType == typeof(Int32))
 				SetValue(newDTO, Convert.ToInt32(value));
 			else if (DTOProperty.PropertyType == typeof(Int32?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? 0 : Convert.ToInt32(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (Int32?)null : Convert.ToInt32(value));
 
 			else if (DTOProperty.PropertyType == typeof(Int64))
 				SetValue(newDTO, Convert.ToInt64(value));
 			else if (DTOProperty.PropertyType == typeof(Int64?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? 0 : Convert.ToInt64(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (Int64?)null : Convert.ToInt64(value));
 
 			else if (DTOProperty.PropertyType == typeof(decimal))
 				SetValue(newDTO, Convert.ToDecimal(value));
 			else if (DTOProperty.PropertyType == typeof(decimal?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? 0 : Convert.ToDecimal(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (decimal?)null : Convert.ToDecimal(value));
 
 			else if (DTOProperty.PropertyType == typeof(Double))
 				SetValue(newDTO, Convert.ToDouble(value));
 			else if (DTOProperty.PropertyType == typeof(Double?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? 0 : Convert.ToDouble(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (Double?)null : Convert.ToDouble(value));
 
 			else if (DTOProperty.PropertyType == typeof(float))
 				SetValue(newDTO, Convert.ToSingle(value));
 			else if (DTOProperty.PropertyType == typeof(float?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? 0 : Convert.ToSingle(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (float?)null : Convert.ToSingle(value));
 
 			else if (DTOProperty.PropertyType == typeof(DateTime))
 				SetValue(newDTO, Convert.ToDateTime(value));
 			else if (DTOProperty.PropertyType == typeof(DateTime?))
-				SetValue(newDTO, string.IsNullOrEmpty(value) ? default(DateTime) : Convert.ToDateTime(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (DateTime?)null : Convert.ToDateTime(value));
 
 			else if (DTOProperty.PropertyType == typeof(bool))
 				SetValue(newDTO, Convert.ToBoolean(value));
 			else if (DTOProperty.PropertyType == typeof(bool?))
-				SetValue(newDTO, !(string.IsNullOrEmpty(value)) && Convert.ToBoolean(value));
+				SetValue(newDTO, string.IsNullOrEmpty(value) ? (bool?)null : Convert.ToBoolean(value));
 			else
 				throw new InvalidCastException("ConvertAndSetValue method failed. Type converter not available for type, " + DTOProperty.PropertyType.Name);
 		}
