@@ -18,6 +18,7 @@ namespace Unique.Meta.Process
         private static ConcurrentDictionary<int, string> m_dictProcessByThreadId;
         private static ConcurrentDictionary<string, bool> m_dictProcessIsPaused;
         private static ConcurrentDictionary<int, CancellationTokenSource> m_dictTaskToken;
+        private static ConcurrentDictionary<int, CancellationTokenSource> m_dictLinkedToken;
 
         // monitor for CES shutdown and abort
         private static ManualResetEvent TerminationNotificationFlag { get; set; }
@@ -39,6 +40,7 @@ namespace Unique.Meta.Process
             CancellationTokenSource = new CancellationTokenSource();
             TerminationCancelToken = CancellationTokenSource.Token;
             m_dictTaskToken = new ConcurrentDictionary<int, CancellationTokenSource>();
+            m_dictLinkedToken = new ConcurrentDictionary<int, CancellationTokenSource>();
         }
 
         public static CancellationToken GetTerminationToken()
@@ -57,7 +59,8 @@ namespace Unique.Meta.Process
                 tokenList.Add(taskSource.Token);
             }
 
-            return CancellationTokenSource.CreateLinkedTokenSource(tokenList.ToArray()).Token;
+            if (tokenList.Count == 1) return TerminationCancelToken;
+            return m_dictLinkedToken.GetOrAdd(ThreadID, id => CancellationTokenSource.CreateLinkedTokenSource(tokenList.ToArray())).Token;
         }
 
         public static bool ShuttingDown
@@ -188,6 +191,11 @@ namespace Unique.Meta.Process
             m_dictStopToken.TryRemove(whichThreadID, out stopToken);
             CancellationTokenSource taskToken;
             m_dictTaskToken.TryRemove(whichThreadID, out taskToken);
+            CancellationTokenSource linkedToken;
+            if (m_dictLinkedToken.TryRemove(whichThreadID, out linkedToken))
+            {
+                linkedToken.Dispose();
+            }
         }
 
         public static void StartProcess(int whichThreadID, string cesProcessName)
@@ -254,14 +262,24 @@ namespace Unique.Meta.Process
 
         public static IDataReader ExecuteReader(IDbCommand dbCommand)
         {
+            IDataReader reader = null;
             try
             {
                 SetCommand(dbCommand);
-                return dbCommand.ExecuteReader();
+                reader = dbCommand.ExecuteReader();
+                return reader;
             }
             finally
             {
-                ClearCommand();
+                try
+                {
+                    ClearCommand();
+                }
+                catch
+                {
+                    if (reader != null) reader.Dispose();
+                    throw;
+                }
             }
         }
 
