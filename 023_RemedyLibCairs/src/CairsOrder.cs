@@ -163,7 +163,7 @@ namespace Remedy.Lib.Cairs
 			// The current status should be something other than the ticket status.
 			// Not really concerned to continue if fields are false.
 			string searchText = "WHERE Order_Trouble_Misc_30 = @0 AND IsTroubleTicket = " + trouble + "  AND Current_Status <> @1";
-			WorkOrderMain cairsOrder = CairsSqlServerDB.Record<WorkOrderMain>.SingleOrDefault(searchText, remedyTicketNumber, remedyTicketStatus);
+			WorkOrderMain cairsOrder = CairsSqlServerDB.Record<WorkOrderMain>.SingleOrDefault(searchText, remedyTicketNumber, (byte)ticketStatus);
 			if (cairsOrder == null)
 			{
 				Logger.Info($"CAIRS Ticket with Remedy number {remedyTicketNumber} was either not found in CAIRS or the ticket status has already been updated.", m_RCISettings);
