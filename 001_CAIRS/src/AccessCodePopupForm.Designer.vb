@@ -88,7 +88,7 @@ Partial Class AccessCodePopupForm
         Me.AcceptButton = Me.SaveButton
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.CancelButton = Me.CancelButton
+        DirectCast(Me, System.Windows.Forms.Form).CancelButton = Me.CancelButton
         Me.ClientSize = New System.Drawing.Size(299, 95)
         Me.Controls.Add(Me.AccessCodeTextBox)
         Me.Controls.Add(Me.ReenterAccessCodeTextBox)
