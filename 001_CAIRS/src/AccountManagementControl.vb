@@ -59,6 +59,7 @@ Public Class AccountManagementControl
     ''' WorkOrderInfo and FrmMain are also pushed by their setters.
     ''' </summary>
     Private Sub LoadAccountData_Reset(ByVal billedAssignmentGuid As Guid)
+        Unique.Utilities.ObjectHelper.DisposeExistingObject(m_manageGrid)
         Me.m_manageGrid = New Cairs.UIHelper.Account.Binding.BindAccountManagement
         Me.m_manageGrid.DefaultChargeType = DefaultChargeType
         Me.m_manageGrid.BilledAssignmentGuid = billedAssignmentGuid
