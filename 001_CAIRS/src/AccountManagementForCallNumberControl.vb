@@ -179,6 +179,10 @@ Public Class AccountManagementForCallNumberControl
     Public Property FrmMain As UIHelper.AssignedEquipment.IRelatedInfo
         Set(value As UIHelper.AssignedEquipment.IRelatedInfo)
             ' Passed on to the current binding object. Reset also copies it into each new one.
+            Dim oldForm = TryCast(Me.m_frmMain, Form)
+            If oldForm IsNot Nothing Then
+                RemoveHandler oldForm.FormClosing, AddressOf FrmMainClosingHandler
+            End If
             Me.m_frmMain = value
             If Me.m_manageGrid IsNot Nothing Then
                 Me.m_manageGrid.FrmMain = Me.m_frmMain
@@ -186,6 +190,7 @@ Public Class AccountManagementForCallNumberControl
 
             Dim tmp = TryCast(Me.m_frmMain, Form)
             If tmp IsNot Nothing Then
+                RemoveHandler tmp.FormClosing, AddressOf FrmMainClosingHandler
                 AddHandler tmp.FormClosing, AddressOf FrmMainClosingHandler
             End If
         End Set
@@ -236,6 +241,7 @@ Public Class AccountManagementForCallNumberControl
         Me.m_masterBilledAssignmentGuid = billedAssignmentGuid
 
         Me.m_dictLoadNumbers = Nothing
+        Me.m_hsNumbersLoading.Clear()
 
         ' A fresh binding object per load. Its settings are copied from this control's properties,
         ' so those must be set before LoadData.
@@ -304,7 +310,7 @@ Public Class AccountManagementForCallNumberControl
         'Set "NumberLoading"
         For Each item In hsNumbersAlreadyLoaded
             ' Each number requested here stays in m_hsNumbersLoading until
-            ' AfterLoadCompletedSuccessfully removes it.
+            ' AfterLoadCompletedSuccessfully removes it or a reset clears the set.
             Me.m_hsNumbersLoading.Add(item)
         Next
 
@@ -688,7 +694,7 @@ Public Class AccountManagementForCallNumberControl
 
     ''' <summary>
     ''' Copies the source's current CallNumberGeneral accounts to the new number. Accounts ended
-    ''' before today and accounts ending before lastAccountEndDate are skipped. Returns True if any
+    ''' before today and accounts ending on or before lastAccountEndDate are skipped. Returns True if any
     ''' current matching account was seen, even when the end-date check then skipped it.
     ''' </summary>
     Private Function AddRowsMatchingChargeType(ByVal helpAccount As Unique.CAIRS.Common.Helpers.Table.BilledAssignment.Account, ByVal chargeType As Unique.DTO.Table.BilledAssignmentAccounts.ChargeType, lastAccountEndDate As Nullable(Of Date)) As Boolean
@@ -714,8 +720,8 @@ Public Class AccountManagementForCallNumberControl
                 If tmpDtend.HasValue Then
                     'TmpDtEnd field contains value = Ended Date
                     'lastAccountEndDate field contains value = Ended Date
-                    If tmpDtend.Value < lastAccountEndDate.Value Then
-                        'Last End Date is greater, the row is  totally ignored
+                    If tmpDtend.Value <= lastAccountEndDate.Value Then
+                        'Last End Date is greater or equal, the row is  totally ignored
                         Continue For
                     End If
                 End If
@@ -723,7 +729,7 @@ Public Class AccountManagementForCallNumberControl
                 'what is left...
                 'TmpDtEnd field MAY and MAY NOT contain value = ended date.
 
-                If tmpDtStart < lastAccountEndDate.Value Then
+                If tmpDtStart <= lastAccountEndDate.Value Then
                     ' Starts the copy the day after the last existing end date so periods do not
                     ' overlap. Example: last end on the 10th and source start on the 1st gives a
                     ' start on the 11th.
@@ -796,6 +802,7 @@ Public Class AccountManagementForCallNumberControl
 
     Private Function SaveAccountData() As Boolean
         If Not Me.ValidateData() Then Return False
+        If Me.m_manageGrid Is Nothing OrElse Me.m_dictLoadNumbers Is Nothing Then Return True
 
 
         Dim midDataSet As DataSet = Me.m_manageGrid.PrimaryDataTable.DataSet
