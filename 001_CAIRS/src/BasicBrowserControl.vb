@@ -56,7 +56,7 @@ Public Class BasicBrowserControl
     End Sub
 
     Private Sub ToolBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBack.Click
-        WebBrowser1.GoBack()
+        m_trackNextNavigation = WebBrowser1.GoBack()
         ' Url is Nothing when no document has loaded, and then m_currentUrl keeps its old value.
         If WebBrowser1.Url IsNot Nothing Then
             m_currentUrl = WebBrowser1.Url.ToString
@@ -64,9 +64,19 @@ Public Class BasicBrowserControl
     End Sub
 
     Private Sub ToolForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolForward.Click
-        WebBrowser1.GoForward()
+        m_trackNextNavigation = WebBrowser1.GoForward()
         If WebBrowser1.Url IsNot Nothing Then
             m_currentUrl = WebBrowser1.Url.ToString
+        End If
+    End Sub
+
+    ' Back and Forward complete asynchronously, so the tracked URL is taken once the page has navigated.
+    Dim m_trackNextNavigation As Boolean
+
+    Private Sub WebBrowser1_Navigated(ByVal sender As Object, ByVal e As WebBrowserNavigatedEventArgs) Handles WebBrowser1.Navigated
+        If m_trackNextNavigation AndAlso e.Url IsNot Nothing Then
+            m_trackNextNavigation = False
+            m_currentUrl = e.Url.ToString
         End If
     End Sub
 
