@@ -495,7 +495,7 @@ Public Class BilledAssignmentCustomerCodeManagementControl
                     Next
                 End If
             End If
-            If numberData?.Info?.BilledAssignmentGuid = Guid.Empty Then
+            If numberData Is Nothing Then
                 Throw New ApplicationException("There was no item number or name record loaded that matches this number.  Cannot edit this record.  If this problem persists, copy this message and email your system administrator so that this problem can be corrected.")
             End If
 
