@@ -170,6 +170,7 @@ Public Class CyclePlanDateItem
                 ' start.
                 If StartDate > EndDate Then
                     CyclePlanRecord.ToDate = DateAdd(DateInterval.Day, 5, StartDate)
+                    AdjustBothDueDateAndBillDate()
                 End If
                 OnPropertyChanged(String.Empty)
                 ' The ripple continues only while rows actually change; a row whose start already
@@ -376,6 +377,7 @@ Public Class CyclePlanDateItem
     Private Function AdjustEndDateIfNeeded() As Boolean
         If NeedDateAdjustment() Then
             CyclePlanRecord.ToDate = DateAdd(DateInterval.Day, 5, StartDate)
+            AdjustBothDueDateAndBillDate()
             Return True
         End If
         Return False
