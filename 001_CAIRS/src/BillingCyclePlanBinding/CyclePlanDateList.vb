@@ -35,8 +35,10 @@ Public Class CyclePlanDateList
             AddHandler d.PropertyChanged, AddressOf ItemPropertyChanged
         Next
         'After the loop is finished, item[0].PreviousItem = lastitem, and lastitem.NextItem = item(0)
-        lastItem.NextItem = MyBase.Item(0)
-        MyBase.Item(0).PreviousItem = lastItem
+        If lastItem IsNot Nothing Then
+            lastItem.NextItem = MyBase.Item(0)
+            MyBase.Item(0).PreviousItem = lastItem
+        End If
     End Sub
 
     Private Sub ItemPropertyChanged(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
