@@ -35,6 +35,7 @@ Public Class BulkImportFileUploadHelper
     ''' upload starts.
     ''' </summary>
     Private Sub StartUpload(ByVal sender As Object, ByVal e As EventArgs)
+        Me.IsCancelled = False
         Me.Data.SetTemplate(Me.Source.ImportTemplate)
         Me.Data.ReportKey = Me.Source.ReportKey
         Me.Data.MenuKey = Me.Source.MenuKey
@@ -171,8 +172,8 @@ Public Class BulkImportFileUploadHelper
 
     ''' <summary>
     ''' Set from the UI thread (progress form cancel or Source.CancelUpload) and read by the worker
-    ''' in DoWork; the barriers keep the worker from reading a stale False. Nothing in this class
-    ''' sets it back to False.
+    ''' in DoWork; the barriers keep the worker from reading a stale False. StartUpload sets it
+    ''' back to False for each new upload.
     ''' </summary>
     Public Property IsCancelled As Boolean
         Get
