@@ -272,8 +272,9 @@ Partial Public Class ButtonPropertiesDisplayNew
       RemoveHandlers()
     End If
     Me.ConfiguredSet = configSetDevice
-    ' On the first call Initialized is still False, so the SetButtonsViewableFields call inside
-    ' LoadDisplayAmc exits early.
+    ' Initialized is set before loading, so the SetButtonsViewableFields call inside
+    ' LoadDisplayAmc also runs on the first call.
+    Me.Initialized = True
     LoadDisplayAmc()
     UpdateActions()
     AddHandlers()
