@@ -260,7 +260,7 @@ Public Class CAIRSDetailsListForm
 
 
   Public Overridable Function NewRecord() As Boolean
-    EditRecord(Guid.Empty)
+    Return EditRecord(Guid.Empty)
   End Function
 #End Region
 
@@ -279,7 +279,7 @@ Public Class CAIRSDetailsListForm
       DisplayMessage.Show("Please select an item to delete.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
       Return False
     Else
-      Dim b As Boolean = ExecuteDeleteRecord(recordGuid, Me, True)
+      Dim b As Boolean = ExecuteDeleteRecord(recordGuid, frmOwner, showWarning)
       If b Then
         ' The list reloads only after a successful delete, so the removed row disappears.
         LoadList(SearchGuid)
@@ -301,7 +301,7 @@ Public Class CAIRSDetailsListForm
     Dim modelState As New ModelState(m_Settings.ActionItems.Delete.Key)
     modelState.HashTable.Add("GUID", recordGuid)
 
-    Return WinController.TransferControl(modelState, Me, True)
+    Return WinController.TransferControl(modelState, ownerForm, True)
   End Function
 
   Public ReadOnly Property SelectedRowNumberInGrid() As Integer
