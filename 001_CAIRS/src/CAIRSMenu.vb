@@ -772,7 +772,7 @@ Public Class CAIRSMenu
             mnu = AddSubMenu(mnuAccountingReports, New UnofficialBillSummarybyNumber, GetType(FrmUnofficialBillSummaryByNumberMenu), False, My.Resources.Images.Summary_by_Num_24)
             mnu.RelatedActions = AddressOf FrmUnofficialBillSummaryByNumberMenu.RelatedActions
             mnu = AddSubMenu(mnuAccountingReports, New UnofficialBillSummarybySubscriber, GetType(FrmUnofficialBillSummaryBySubscriberMenu), False, My.Resources.Images.Summary_by_Sub_24)
-            mnu.RelatedActions = AddressOf FrmUnofficialBillSummaryByNumberMenu.RelatedActions
+            mnu.RelatedActions = AddressOf FrmUnofficialBillSummaryBySubscriberMenu.RelatedActions
             mnu = AddSubMenu(mnuAccountingReports, New FinancialSummary, GetType(FrmBillingFinancialSummaryMenu), False, My.Resources.Images.Finance_Sum_24)
             mnu.RelatedActions = AddressOf FrmBillingFinancialSummaryMenu.RelatedActions
 
@@ -1203,7 +1203,7 @@ Public Class CAIRSMenu
         mnu.RelatedActions = AddressOf FrmCALTETIXZoneMenu.RelatedActions
 
         mnu = AddSubMenu(caltetix, New CALTETIXLan, GetType(FrmCALTETIXLanMenu), False, My.Resources.Images.Set_Device_24)
-        mnu.RelatedActions = AddressOf FrmCALTETIXZoneMenu.RelatedActions
+        mnu.RelatedActions = AddressOf FrmCALTETIXLanMenu.RelatedActions
 
         mnu = AddSubMenu(caltetix, New CALTETIXConfigFile, GetType(FrmCALTETIXConfigFileMenu), False, My.Resources.Images.Attach_File_24)
         mnu.RelatedActions = AddressOf FrmCALTETIXConfigFileMenu.RelatedActions
