@@ -47,8 +47,12 @@ Public Class CairsSwitchTranslateNumber
                             End If
                         Else
                             cnrLoc = InStr(insertvalue, "&&")
-                            ' Without "&&", the end row keeps its previous value.
-                            If (cnrLoc > 0) Then drRow("Value") = Mid(insertvalue, cnrLoc + 2)
+                            ' Without "&&", the end row is cleared.
+                            If (cnrLoc > 0) Then
+                                drRow("Value") = Mid(insertvalue, cnrLoc + 2)
+                            Else
+                                drRow("Value") = ""
+                            End If
                         End If
                     End If
                 End If
@@ -74,7 +78,7 @@ Public Class CairsSwitchTranslateNumber
                 Return False
             End If
             ' Equal values are rejected as well, so a range needs at least two numbers.
-            If CInt(numStart) >= CInt(numEnd) Then
+            If CDbl(numStart) >= CDbl(numEnd) Then
                 DisplayMessage.ShowMessage("End range should not be smaller than the begining range: " & dumpRange, MsgBoxStyle.Exclamation, Nothing)
                 Return False
             End If
