@@ -47,7 +47,7 @@ Public Class ClientDBHelper
 
     Public Sub CloseConnection()
         Try
-            If Not m_IsInfragistics Then
+            If Not m_IsInfragistics OrElse m_OleDBConn IsNot Nothing Then
                 m_OleDBConn.Close()
             End If
         Catch ex As Exception
