@@ -189,8 +189,9 @@ Public Class InfragisticsExcelVirtualDriver
 
     Private Function IsDateType(cell As WorksheetCell) As Boolean
         If TypeOf cell.Value Is Double Then
-            Dim fmtString As String = cell.CellFormat.FormatString.ToLower
-            ' Any format string containing "m", "d" or "yy", in any case, is treated as a date.
+            Dim fmtString As String = System.Text.RegularExpressions.Regex.Replace(cell.CellFormat.FormatString.ToLower, "\[[^\]]*\]", "")
+            ' Bracketed sections such as colours and locale tags are ignored; any remaining format
+            ' containing "m", "d" or "yy", in any case, is treated as a date.
             If fmtString.Contains("m") OrElse fmtString.Contains("d") OrElse
                 fmtString.Contains("yy") Then
                 '' mm, dd, yyyy would be contained in date dormat
@@ -247,10 +248,10 @@ Public Class InfragisticsExcelVirtualDriver
 
     Public Shared Function GetDataSource(p_ConnString As String) As String
         Dim oMatch As System.Text.RegularExpressions.Match
-        ' (.+) is greedy and captures everything after "DataSource=" to the end of the string, so
-        ' DataSource must be the last segment. "Provider=Infragistics;DataSource=C:\a.xls" yields
+        ' (.+?) captures everything after "DataSource=" to the end of the string, less any trailing
+        ' semicolons, so DataSource must be the last segment. "Provider=Infragistics;DataSource=C:\a.xls" yields
         ' "C:\a.xls".
-        oMatch = System.Text.RegularExpressions.Regex.Match(p_ConnString, "(^|;)DataSource=(.+);*", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        oMatch = System.Text.RegularExpressions.Regex.Match(p_ConnString, "(^|;)DataSource=(.+?);*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
         If oMatch.Groups.Count < 2 Then
 
         End If
@@ -273,8 +274,7 @@ Public Class InfragisticsExcelVirtualDriver
     Private Sub FillXSLX(p_strQuery As String, ByRef dt As DataTable, endRow As Integer?)
 
         Dim xlsxSheetNumber As Short
-        ' The dictionary uses the default comparer, so the name must match the sheet's case
-        ' exactly.
+        ' The dictionary ignores case, so the name may differ from the sheet's case.
         If Not SheetNameToNumberLookup.TryGetValue(p_strQuery, xlsxSheetNumber) Then
             Throw New Exception("Invalid sheet : " & p_strQuery & ". Make sure that the sheet name (query) is found in the excel file. " &
                                                          "Valid sheet names are " & m_xlsxSheetNames)
@@ -300,7 +300,7 @@ Public Class InfragisticsExcelVirtualDriver
     Private Function GetXLSXSheetNames_SetLookup() As String()
         Using xlsxReader As XLSXReader = New XLSXReader(m_ExcelFilePath)
             xlsxReader.Open()
-            m_XLSXSheetNameNumberLookup = New Dictionary(Of String, Short)
+            m_XLSXSheetNameNumberLookup = New Dictionary(Of String, Short)(StringComparer.OrdinalIgnoreCase)
             Dim strSheetNames As New List(Of String)
             m_xlsxSheetNames = ""
             For Each sheet As Unique.DataFile.XLSX.Reader.WorkSheetName In xlsxReader.ListWorksheetNames()
