@@ -301,11 +301,11 @@ Public Class WorkOrderAMCDropdownManager
             If e.Cell.Tag Is Nothing Then
                 e.Cell.Tag = e.Cell.Value.ToString
 
-                UpdateDropDowns(CType(e.Cell.Value, Guid), e)
+                If TypeOf e.Cell.Value Is Guid Then UpdateDropDowns(CType(e.Cell.Value, Guid), e)
             Else
                 If e.Cell.Tag.ToString <> e.Cell.Value.ToString Then
                     e.Cell.Tag = e.Cell.Value.ToString
-                    UpdateDropDowns(CType(e.Cell.Value, Guid), e)
+                    If TypeOf e.Cell.Value Is Guid Then UpdateDropDowns(CType(e.Cell.Value, Guid), e)
                 End If
             End If
         End If
