@@ -182,6 +182,7 @@ Partial Public Class ConfiguredSet
         Dim deviceID As Integer = SetDevice.PrimaryKey
         Dim confBtn As DataRow = Nothing
         For Each btnRow As DataRow In ButtonPropertyDataSource.Rows
+            If btnRow.RowState = DataRowState.Deleted Then Continue For
             Dim btnNum As Integer = CInt(btnRow(Schema.SetButton.Fields.BtnNum.ToString))
             Dim btnType As SetTypeButton.ButtonType = CType(btnRow(Schema.SetButton.Fields.BtnType.ToString), SetTypeButton.ButtonType)
             If btnNum = 1 AndAlso btnType = 0 Then
@@ -196,6 +197,7 @@ Partial Public Class ConfiguredSet
         ' This walks backwards because the removals below can delete rows from SetButton, which
         ' would shift the indexes of rows not yet visited.
         For deleteCount As Integer = SetRecord.Tables("SetButton").Rows.Count - 1 To 0 Step -1
+            If SetRecord.Tables("SetButton").Rows(deleteCount).RowState = DataRowState.Deleted Then Continue For
             Dim btnNum As Integer = CInt(SetRecord.Tables("SetButton").Rows(deleteCount)(Schema.SetButton.Fields.BtnNum.ToString))
             Dim btnType As SetTypeButton.ButtonType = CType((SetRecord.Tables("SetButton").Rows(deleteCount)(Schema.SetButton.Fields.BtnType.ToString)), SetTypeButton.ButtonType)
             Dim btnChannel As Integer = CInt(SetRecord.Tables("SetButton").Rows(deleteCount)(Schema.SetButton.Fields.BtnChannel.ToString))
@@ -379,7 +381,7 @@ Partial Public Class ConfiguredSet
             ElseIf numberDs.Tables.Contains("NumberPlanBySiteAndSwitch") Then
                 sNumberPlanBySwitchAndSiteTable = "NumberPlanBySiteAndSwitch"
             Else
-                Throw New ArgumentOutOfRangeException("Unable able to locate the number plan table")
+                Throw New ArgumentOutOfRangeException("numberDs", "Unable able to locate the number plan table")
             End If
 
             For Each NumberPlanRow As DataRow In numberDs.Tables(sNumberPlanBySwitchAndSiteTable).Rows
