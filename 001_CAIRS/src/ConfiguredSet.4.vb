@@ -118,27 +118,27 @@ Partial Public Class ConfiguredSet
             Exit Sub 'nothing to do since the setType and the button number MUST be aligned
         End If
 
-        ' Each pass shifts every button by exactly one. For example, with a lowest button of 2 and
+        ' Each pass shifts every button by the gap between the lowest button and the primary key. For example, with a lowest button of 2 and
         ' a primary key of 1, buttons 2, 3, 4 become 1, 2, 3. SetButton rows and ButtonProperties
         ' rows get the same shift so the two tables keep matching button numbers.
         If firstButtonNumber > controllingButton Then
             'first button is 2 and conversion is 1
             'this one is harder they all change
             For Each rowConSetBtns As DataRow In SetRecord.Tables("SetButton").Rows
-                rowConSetBtns.Item(SetButton.Fields.ButtonNumber.ToString) = CInt(rowConSetBtns.Item(SetButton.Fields.ButtonNumber.ToString)) - 1
+                rowConSetBtns.Item(SetButton.Fields.ButtonNumber.ToString) = CInt(rowConSetBtns.Item(SetButton.Fields.ButtonNumber.ToString)) - (firstButtonNumber - controllingButton)
             Next
             For Each rowButtonProp As DataRow In ButtonPropertyDataSource.Rows
-                rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString) = CInt(rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString)) - 1
+                rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString) = CInt(rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString)) - (firstButtonNumber - controllingButton)
                 rowButtonProp.EndEdit()
             Next
 
         ElseIf firstButtonNumber < controllingButton Then
             'first button is 2 and conversion is 4
             for each row as datarow in  SetRecord.Tables("SetButton").Rows
-                row.Item(SetButton.Fields.ButtonNumber.ToString()) = CInt(row.Item(SetButton.Fields.ButtonNumber.ToString())) + 1
+                row.Item(SetButton.Fields.ButtonNumber.ToString()) = CInt(row.Item(SetButton.Fields.ButtonNumber.ToString())) + (controllingButton - firstButtonNumber)
             Next
             For Each rowButtonProp As DataRow In ButtonPropertyDataSource.Rows
-                rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString) = CInt(rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString)) + 1
+                rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString) = CInt(rowButtonProp.Item(SetButton.Fields.ButtonNumber.ToString)) + (controllingButton - firstButtonNumber)
                 rowButtonProp.EndEdit()
             Next
         End If
