@@ -169,7 +169,10 @@ Partial Public Class ConfiguredSet
             End Get
             Set(ByVal value As DataRow)
                 Dim row As DataRow = Me.GetNumberRow(ba)
-                row = value
+                If row Is Nothing Then
+                    Return
+                End If
+                row.ItemArray = value.ItemArray
             End Set
         End Property
 
@@ -179,7 +182,10 @@ Partial Public Class ConfiguredSet
             End Get
             Set(ByVal value As DataRow)
                 Dim row As DataRow = Me.GetNumberRow(btnNumber, btnType, btnChannel)
-                row = value
+                If row Is Nothing Then
+                    Return
+                End If
+                row.ItemArray = value.ItemArray
             End Set
         End Property
 
@@ -291,6 +297,9 @@ Partial Public Class ConfiguredSet
             Dim memberRow As DataRow
 
             For Each memberRow In m_confSet.SetRecord.Tables(AutomaticCallDistributionMember.TblName).Rows
+                If memberRow.RowState = DataRowState.Deleted Then
+                    Continue For
+                End If
                 Dim entry As Guid
                 entry = CType(memberRow.Item(AutomaticCallDistributionMember.Fields.ACDID.ToString), Guid)
                 If entry = acdGuid Then
@@ -517,7 +526,7 @@ Partial Public Class ConfiguredSet
                     End If
                     If CInt(m_confSet.ButtonPropertyDataSource.Rows(btnIndex).Item(SetButton.Fields.Number.ToString)) = btnNumber AndAlso CInt(m_confSet.ButtonPropertyDataSource.Rows(btnIndex).Item(SetButton.Fields.ButtonType.ToString)) = btnType Then
                         m_confSet.ButtonPropertyDataSource.Rows(btnIndex).Delete()
-                        Exit Function
+                        Return True
                     End If
                 Next
             End If
