@@ -83,9 +83,9 @@ Partial Public Class ConfiguredSet
         End Property 'FieldValue
 
         Public Function HasIntercomGroup() As Boolean
-            ' Counts every row in the IntercomGroupMember table, whichever button it belongs to.
-            ' Rows marked deleted still count until changes are accepted.
-            If m_confSet.SetRecord.Tables("IntercomGroupMember").Rows.Count > 0 Then
+            ' Counts every live row in the IntercomGroupMember table, whichever button it belongs to.
+            ' Rows marked deleted are not counted.
+            If m_confSet.SetRecord.Tables("IntercomGroupMember").Select().Length > 0 Then
                 Return True
             Else
                 Return False
