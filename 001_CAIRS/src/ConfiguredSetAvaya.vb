@@ -72,7 +72,7 @@ Public Class ConfiguredSetAvaya
             cosGuidCol.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionName_Avaya
 
             Dim locIDColHdr As Infragistics.Win.UltraWinGrid.UltraGridColumn = devicePropsGrid.Rows.Band.Columns(DirectoryLinePropertiesSchema.Fn(DirectoryLineProperties.Fields.Location_Name))
-            locIDColHdr.Header.Caption = My.Resources.Messages.SwitchClassOfRestrictionName_Avaya & " Name"
+            locIDColHdr.Header.Caption = "Location Name"
         End If
     End Sub
 
