@@ -202,7 +202,8 @@ Partial Public Class ConfiguredSetDevice
         Dim buttonType As Unique.DTO.Table.SetTypeButton.ButtonType = CType(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Type)), Unique.DTO.Table.SetTypeButton.ButtonType)
         ' Features are rejected before the button. Rejecting an added row detaches it, so its GUID
         ' could no longer be read for the feature lookup.
-        Dim features() As DataRow = GetFeaturesForButton(GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.GUID, buttonNumber, buttonType, 0, DataRowVersion.Current))
+        Dim buttonChannel As Integer = CInt(btn(ConfSetButtonSchema.Fn(ConfiguredSetButton.Fields.Button_Channel)))
+        Dim features() As DataRow = GetFeaturesForButton(GetButtonValue(Of Guid)(ConfiguredSetButton.Fields.GUID, buttonNumber, buttonType, buttonChannel, DataRowVersion.Current))
         For Each feature As DataRow In features
             feature.RejectChanges()
         Next
@@ -244,11 +245,12 @@ Partial Public Class ConfiguredSetDevice
         ' re-runs the query above against the current rows.
         For i As Integer = btns.Count() - 1 To 0 Step -1
             Dim btn = btns.ElementAtOrDefault(i)
-            ' Buttons on a non-zero channel always delete with scripts ignored. Number buttons
+            ' Buttons on a non-zero channel delete with scripts ignored, and are skipped when the
+            ' caller asked for IgnoreRecord. Number buttons
             ' pass the caller's ignoreScripts only when MustDeleteAppearnces is True. Other
             ' buttons are skipped when the caller asked for IgnoreRecord.
             If btn.ButtonChannel <> 0 Then
-                If Not DeleteButton(btn.ButtonNumber, btn.ButtonType, btn.ButtonChannel, ActionProcessing.IgnoreScripts, False, deletingEntireSet) Then
+                If ignoreScripts <> ActionProcessing.IgnoreRecord AndAlso Not DeleteButton(btn.ButtonNumber, btn.ButtonType, btn.ButtonChannel, ActionProcessing.IgnoreScripts, False, deletingEntireSet) Then
                     Return
                 End If
             ElseIf MustDeleteAppearnces AndAlso btn.ConfBtnType = ConfiguredSetButton.ConfiguredSetButtonType.Number Then
@@ -437,7 +439,7 @@ Partial Public Class ConfiguredSetDevice
             DeviceModelState.ActionKey = "ConfiguredSetDevice.INSERT.InsertWOComponentRec"
             DeviceModelState.SecurityActionKey = "SetManagement.INSERT"
             WinController.TransferControl(DeviceModelState)
-            DeviceModelState.HashTable("ConfiguredSetDevice.INSERT.InsertWOComponentRec") = False
+            DeviceModelState.HashTable("AddNewComponentOnWO") = False
         End If
     End Sub
 
