@@ -19,10 +19,11 @@ Partial Public Class ConfiguredSetDevice
         Try
             clearButtonsWhenChangingSetType = Unique.Framework.SystemSetting.Data.ApplicationData.Settings.GetBool("Clear Buttons when Changing SetType", False)
             Dim featuresColumn As DataColumn
-            ' On a load error the failure is reported and DeviceLoadFailed is raised, and nothing
-            ' else in this method runs, including the matching UpdateAsyncProcessesRunning(-1).
+            ' On a load error the failure is reported and the matching UpdateAsyncProcessesRunning(-1)
+            ' runs before DeviceLoadFailed is raised (its handler may close the window); nothing else runs.
             If e.Exception IsNot Nothing Then
                 DisplayMessage.ShowErrorForm(Nothing, e.Exception, ExceptionMessageBoxSymbol.Error, "")
+                UpdateAsyncProcessesRunning(-1)
                 RaiseEvent DeviceLoadFailed(Me, EventArgs.Empty)
                 Return
             End If
@@ -147,6 +148,11 @@ Partial Public Class ConfiguredSetDevice
             Else
                 If Not GuidHelper.IsGuidValueEmpty(e.Row(SetMain.Fields.SetType.ToString())) Then
                     e.ProposedValue = e.Row(e.Column)
+                    Dim previousVersion As DataRowVersion = If(e.Row.HasVersion(DataRowVersion.Proposed), DataRowVersion.Current, DataRowVersion.Original)
+                    If e.Row.HasVersion(previousVersion) Then
+                        SetType_PrimaryNumberButtonChanged = True
+                        e.Row(e.Column) = e.Row(e.Column, previousVersion)
+                    End If
                     DisplayMessage.ShowMessage("Cannot change the primary number button once the set type has been selected.", MsgBoxStyle.Exclamation, Nothing)
                     Return
                 End If
