@@ -77,7 +77,7 @@ Partial Public Class ConfiguredSetDevice
                     ' ColumnChanged fires after the value is stored, so the Current version
                     ' already holds the new value. Channel 0 is always passed here, whatever
                     ' btnChannel the row has.
-                    SetScriptFieldToValue(ConfSetButtonSchema.ViewFields(colName).TableName, colName, GetButtonValueTranslated(colName, btnNumber, btnType, 0, DataRowVersion.Current), btnNumber, btnType, False, False, False, SwitchScriptTableAssoc.DataRowState.Deleted, "", True)
+                    SetScriptFieldToValue(ConfSetButtonSchema.ViewFields(colName).TableName, colName, GetButtonValueTranslated(colName, btnNumber, btnType, 0, DataRowVersion.Current), btnNumber, btnType, False, False, False, SwitchScriptTableAssoc.DataRowState.Modified, "", True)
                 End If
             End If
         End If
@@ -249,9 +249,11 @@ Partial Public Class ConfiguredSetDevice
 
                 Dim directoryLinePropertyFields = From f As DBField In _confSetButton.ViewFields Where f.TableName = "DirectoryLineProperties" Select f.NameInView
                 Dim defaultNumber = GetButton(PrimaryKey, 0, 0)
-                For Each fieldName In directoryLinePropertyFields
-                    newRow(fieldName) = defaultNumber(fieldName)
-                Next
+                If defaultNumber IsNot Nothing Then
+                    For Each fieldName In directoryLinePropertyFields
+                        newRow(fieldName) = defaultNumber(fieldName)
+                    Next
+                End If
             End If
 
             Buttons.Rows.Add(newRow)
@@ -334,6 +336,7 @@ Partial Public Class ConfiguredSetDevice
                         Next
                     Next
                 End If
+                selectFrm.Dispose()
                 ' With no existing feature codes, only the deletion script queued above is
                 ' left.
                 If dt.Rows.Count > 0 Then
@@ -357,6 +360,7 @@ Partial Public Class ConfiguredSetDevice
                     End If
                     DoLoadSwitchFeatureScripts(btnNumber, btnType, btnChannel, String.Empty, _
                                                       selectFeatureFrm.GetFeatureString(False, 0), True, False, True)
+                    selectFeatureFrm.Dispose()
                 End If
             End If
         End If
