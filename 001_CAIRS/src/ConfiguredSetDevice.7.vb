@@ -437,7 +437,9 @@ Partial Public Class ConfiguredSetDevice
         Dim schema As New DirectoryNumberBySwitchAndSite
         Dim dt As DataTable = e.GetValueFromHash(Of DataSet)("DataSet").Tables(0)
 
-        ' The number plan is taken from the first row, so the lookup must return at least one row.
+        ' The number plan is taken from the first row. A number that is in no plan returns no rows,
+        ' and then nothing is done.
+        If dt.Rows.Count = 0 Then Exit Sub
         Dim numberPlanGuid As Guid = CType(dt.Rows(0)(schema.Fn(DirectoryNumberBySwitchAndSite.Fields.NumberPlanGuid, False)), Guid)
 
         GetAreaCodeByNumberPlan(numberPlanGuid, btnNumber, btnType)
