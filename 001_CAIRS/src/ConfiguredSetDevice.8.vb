@@ -66,12 +66,8 @@ Partial Public Class ConfiguredSetDevice
         modelStateGetNumber.HashTable.Add(SWITCH_GUID, Me.GetDeviceValue(Common.Schema.View.ConfiguredSetDevice.Fields.SwitchGUID, DataRowVersion.Current))
         modelStateGetNumber.HashTable.Add("Directory_Main", number)
         modelStateGetNumber.HashTable.Add("SubAction", strGetNumberListSubaction)
-        ' If the transfer throws before a DataSet is stored, the missing "DataSet" key below
-        ' sends this into the not-found branch, so a failed call looks like an unknown number.
-        Try
-            WinController.TransferControl(modelStateGetNumber)
-        Catch ex As Exception
-        End Try
+        ' A failed transfer throws to the caller instead of being reported as an unknown number.
+        WinController.TransferControlNoUI(modelStateGetNumber)
 
         schemaDirectoryNumber = New Common.Schema.View.DirectoryNumberBySwitchAndSite
 
@@ -334,8 +330,8 @@ Partial Public Class ConfiguredSetDevice
     ''' <summary>
     ''' Looks up an unreserved port for the device's current site, switch and port category.
     ''' Returns Guid.Empty for an empty input or when no port is found, and puts the
-    ''' ReturnMessage text on the device's port cell. Unlike the number lookup, transfer
-    ''' exceptions reach the caller, and the transfer must store a "DataSet".
+    ''' ReturnMessage text on the device's port cell. Transfer exceptions reach the caller,
+    ''' and unlike the number lookup the transfer must store a "DataSet".
     ''' </summary>
     Public Function LoadPortFromDatabase(port As String) As Guid
         If String.IsNullOrEmpty(port) Then Return Guid.Empty
