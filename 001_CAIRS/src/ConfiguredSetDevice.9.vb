@@ -145,8 +145,10 @@ Partial Public Class ConfiguredSetDevice
                 Buttons.Columns(fld).SetColumnRequired(True)
             Next
             If LastSelectedAppearnce IsNot Nothing Then
-
-                Select Case btnSpecHand
+                Dim requiredFields As List(Of String) = fields
+                Dim lastSpecHand As Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType
+                lastSpecHand = CInt(GetButtonValue(Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.Fields.ConfSetButtonType, LastSelectedAppearnce.ButtonNumber, LastSelectedAppearnce.ButtonType, LastSelectedAppearnce.ButtonChannel, DataRowVersion.Current))
+                Select Case lastSpecHand
                     Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.CPU
                         fields = GetCpuButtonPropertiesPaneRequiredFields()
                     Case Unique.CAIRS.Common.Schema.View.ConfiguredSetButton.ConfiguredSetButtonType.Feature
@@ -157,7 +159,7 @@ Partial Public Class ConfiguredSetDevice
                         fields = GetNumberButtonPropertiesPaneRequiredFields()
                 End Select
                 For Each fld In fields
-                    Buttons.Columns(fld).SetColumnRequired(False)
+                    If Not requiredFields.Contains(fld) Then Buttons.Columns(fld).SetColumnRequired(False)
                 Next
 
             End If
