@@ -546,7 +546,7 @@ Partial Public Class ConfiguredSetDevice
         ' in-progress edits are visible.
         If rowVersion = DataRowVersion.Current AndAlso (Not DeviceRow Is Nothing) AndAlso (DeviceRow.HasVersion(DataRowVersion.Proposed)) Then
             Return DeviceRow(fldName, DataRowVersion.Proposed)
-        ElseIf rowVersion = DataRowVersion.Original AndAlso DeviceRow.HasVersion(DataRowVersion.Proposed) AndAlso DeviceRow.HasVersion(DataRowVersion.Current) Then
+        ElseIf rowVersion = DataRowVersion.Original AndAlso (Not DeviceRow Is Nothing) AndAlso DeviceRow.HasVersion(DataRowVersion.Proposed) AndAlso DeviceRow.HasVersion(DataRowVersion.Current) Then
             Return DeviceRow(fldName, DataRowVersion.Current)
         ElseIf (Not DeviceRow Is Nothing) AndAlso Me.DeviceRow.HasVersion(rowVersion) Then
             Return DeviceRow(fldName, rowVersion)
