@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Imports System.Data.Common
 
 ''' <summary>
 ''' Carries either a grid row or a DataRow to handlers and reads a field by name from whichever one
@@ -39,7 +40,20 @@ Public Class Connection
    Implements INotifyPropertyChanged
 
 
-    Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
+    <NonSerialized> _
+    Private m_propertyChanged As PropertyChangedEventHandler
+
+    Public Custom Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
+        AddHandler(ByVal value As PropertyChangedEventHandler)
+            m_propertyChanged = CType([Delegate].Combine(m_propertyChanged, value), PropertyChangedEventHandler)
+        End AddHandler
+        RemoveHandler(ByVal value As PropertyChangedEventHandler)
+            m_propertyChanged = CType([Delegate].Remove(m_propertyChanged, value), PropertyChangedEventHandler)
+        End RemoveHandler
+        RaiseEvent(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
+            If m_propertyChanged IsNot Nothing Then m_propertyChanged.Invoke(sender, e)
+        End RaiseEvent
+    End Event
 
     'Notifies that property changes
     Public Sub NotifyPropertyChanged(ByVal info As [String])
@@ -70,7 +84,12 @@ Public Class Connection
         If Me.IntegratedSecurity Then
             retval = String.Format ("Data Source={0};Initial Catalog={1};Integrated Security=SSPI", Me.Server, Me.DatabaseName)
         Else
-            retval = String.Format ("Data Source={0};Initial Catalog={1};user={2};password={3}", Me.Server, Me.DatabaseName, Me.UserName, Me.Password)
+            Dim builder As New DbConnectionStringBuilder()
+            builder("Data Source") = Me.Server
+            builder("Initial Catalog") = Me.DatabaseName
+            builder("user") = Me.UserName
+            builder("password") = Me.Password
+            retval = builder.ConnectionString
         End If
         Return retval
     End Function
