@@ -51,8 +51,9 @@ Public MustInherit Class BaseNumberPortDropDown
 
         If oDataSet Is Nothing Then Throw New Exception("Unable to locate a DataSet to update")
 
-        ' The table name comes from the column key of m_cellToUpdate, so that field must be set
-        ' before this call.
+        ' The table name comes from the column key of m_cellToUpdate; when that field is not set
+        ' (drop-down opened from a plain text box) there is no table to update.
+        If m_cellToUpdate Is Nothing Then Return
         Dim strTableName As String = Properties.DropDownTableName(m_cellToUpdate.Column.Key)
         Dim result() As DataRow = oDataSet.Tables(strTableName).Select("ValueKEY" & "='" & valueKey.ToString & "'")
         ' The row is added only when no row has this key, so repeated calls for one value do not
