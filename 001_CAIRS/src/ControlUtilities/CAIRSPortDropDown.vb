@@ -269,12 +269,12 @@ Namespace ControlUtilities
 #Region "IDisposable Support "
 
         Protected Overrides Sub Dispose(disposing As Boolean)
-            MyBase.Dispose(disposing)
             If Not (Me.disposedValue) Then
                 If disposing Then
                     Me.portSelector.Dispose()
                 End If
             End If
+            MyBase.Dispose(disposing)
         End Sub
 
 #End Region
