@@ -23,13 +23,14 @@ Namespace ControlUtilities
             For Each ctl As Control In ownerControls
                 If TypeOf ctl Is DateTimePicker Then
                     dtpBuilder = CType(ctl, DateTimePicker)
+                    AddHandler dtpBuilder.ValueChanged, AddressOf dtbBuilding_ValueChanged
                     Exit For
                 End If
             Next
 
             If dtpBuilder Is Nothing Then
-                ' Only a picker created here gets the ValueChanged handler; a reused picker keeps
-                ' whatever handlers it already had.
+                ' A picker created here gets the ValueChanged handler when it is built; a reused
+                ' picker gets it above.
                 CreateDateTimePickerBuilder(ownerControls)
             End If
 
@@ -57,7 +58,7 @@ Namespace ControlUtilities
             dtpBuilder = New DateTimePicker()
             dtpBuilder.Format = DateTimePickerFormat.Custom
             ' hh is the 12-hour clock.
-            dtpBuilder.CustomFormat = "MM/dd/yyyy hh:mm:ss"
+            dtpBuilder.CustomFormat = "MM/dd/yyyy hh:mm:ss tt"
             AddHandler dtpBuilder.ValueChanged, AddressOf dtbBuilding_ValueChanged
             ownerControls.Add(dtpBuilder)
         End Sub
@@ -69,17 +70,17 @@ Namespace ControlUtilities
                 Exit Sub
             End If
 
-            ' An empty cell counts as DateTime.MinValue, whose month is 1, so on an empty cell
-            ' only a January pick is written.
+            ' An empty cell counts as DateTime.MinValue, so on an empty cell only a pick in that
+            ' same month is written.
             Dim cellDate As DateTime = DateTime.MinValue
 
             If m_cellToUpdate.Value IsNot DBNull.Value Then
                 cellDate = CDate(m_cellToUpdate.Value)
             End If
 
-            ' Only the month number is compared. Cell 03/15/2023 with pick 03/02/2024 is written;
-            ' pick 04/01/2023 is not.
-            If cellDate.Month = dtpBuilder.Value.Month Then
+            ' The year and month are compared. Cell 03/15/2023 with pick 03/02/2023 is written;
+            ' picks 03/02/2024 and 04/01/2023 are not.
+            If cellDate.Year = dtpBuilder.Value.Year AndAlso cellDate.Month = dtpBuilder.Value.Month Then
                 'Validate the new date is within the correct month for the plate. Plate does not allow editing dates outside the Start/End
                 'date of the month
                 m_cellToUpdate.Value = dtpBuilder.Value
@@ -148,7 +149,12 @@ Namespace ControlUtilities
 
         Private Sub txtDateTimePickerDropdown_BeforeEditorButtonDropDown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.BeforeEditorButtonDropDownEventArgs) Handles txtDateTimePickerDropdown.BeforeEditorButtonDropDown
             If TypeOf e.Context Is Infragistics.Win.UltraWinGrid.UltraGridCell Then
-                m_cellToUpdate = CType(e.Context, Infragistics.Win.UltraWinGrid.UltraGridCell)
+                Dim contextCell As Infragistics.Win.UltraWinGrid.UltraGridCell = CType(e.Context, Infragistics.Win.UltraWinGrid.UltraGridCell)
+                m_cellToUpdate = Nothing
+                If contextCell.Value IsNot DBNull.Value Then
+                    dtpBuilder.Value = CDate(contextCell.Value)
+                End If
+                m_cellToUpdate = contextCell
             Else
                 ' Clearing the cell stops a later picker change from writing into the cell of an
                 ' earlier dropdown.
