@@ -456,6 +456,7 @@ Public Class DisplayCustomizationManager
                     Dim subMenuItem As ToolStripItem = showColMenuItem.DropDownItems.Add(col.Caption, Nothing, AddressOf ShowColumn)
                     subMenuItem.Tag = col.ColumnName
                 Next
+                existingContextMenu.Items.Add(showColMenuItem)
             End If
         End If
     End Sub
@@ -688,11 +689,15 @@ Public Class DisplayCustomizationManager
         m_gridRow = WinGridUtility.UltraGridHelper.GetRowFromPoint(m_ultraGrid, locationInGrid, False, True)
     End Sub
     Public Sub ShowColumn(ByVal sender As Object, ByVal e As EventArgs)
-        ' Handles only classic MenuItem senders. Tag must hold the column name.
-        If Not TypeOf sender Is MenuItem Then Return
-        Dim selMI As MenuItem = DirectCast(sender, MenuItem)
-
-        Dim columnName As String = selMI.Tag
+        ' Handles classic MenuItem and ToolStripItem senders. Tag must hold the column name.
+        Dim columnName As String
+        If TypeOf sender Is ToolStripItem Then
+            columnName = DirectCast(sender, ToolStripItem).Tag
+        Else
+            If Not TypeOf sender Is MenuItem Then Return
+            Dim selMI As MenuItem = DirectCast(sender, MenuItem)
+            columnName = selMI.Tag
+        End If
         Dim curBand As Infragistics.Win.UltraWinGrid.UltraGridBand = Me.GridBand
         If curBand Is Nothing Then Return
 
