@@ -340,9 +340,9 @@ Namespace ControlUtilities.DockManager
 					' Raise the changed event since all needed updates were done.
 					If (raiseChangedEvent) Then OnDockManagerChanged()
 				Catch ex As Exception
-					' Outside debug mode any failure is silent, the changed event is not raised,
+					' Any failure is reported to the user, the changed event is not raised,
 					' and the panes stay as the loader left them.
-					If Main.DebugMode Then DisplayMessage.ShowErrorForm(Nothing, ex, ExceptionMessageBoxSymbol.Error, "")
+					DisplayMessage.ShowErrorForm(FormDetail, ex, ExceptionMessageBoxSymbol.Error, "")
 				End Try
 			End If
 		End Sub
