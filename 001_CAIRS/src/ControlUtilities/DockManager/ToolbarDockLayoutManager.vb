@@ -505,6 +505,7 @@ Namespace ControlUtilities.DockManager
 
         Private Sub RefreshSharedGallery_AsyncCommandEnded(ByVal sender As Object, ByVal e As Unique.CoreBase.Root.Events.TransferEventArgs)
             RemoveHandler e.TransferCommand.AsyncCommandEnded, AddressOf RefreshSharedGallery_AsyncCommandEnded
+            If Not e.TransferCommand.ModelState.Exception Is Nothing Then Return
             RefreshSharedGallery_DoRefresh(e.TransferCommand.ModelState)
         End Sub
 
@@ -857,7 +858,7 @@ Namespace ControlUtilities.DockManager
 
         ''' <summary>
         ''' Returns Nothing when no item is active, when the active item belongs to another gallery,
-        ''' when it is the shared "(Add New Layout)" item, or when its title is blank.
+        ''' when it is a personal or shared "(Add New Layout)" item, or when its title is blank.
         ''' </summary>
         Private Function GetGalleryActiveItem(ByVal myGallery As Infragistics.Win.UltraWinToolbars.PopupGalleryTool) As Infragistics.Win.UltraWinToolbars.GalleryToolItem
             Dim myGalleryActiveItem As Infragistics.Win.UltraWinToolbars.GalleryToolItem
@@ -865,6 +866,7 @@ Namespace ControlUtilities.DockManager
             If myGalleryActiveItem Is Nothing Then Return Nothing
             If Not myGallery.Items.Exists(myGalleryActiveItem.Key) Then Return Nothing
             If myGalleryActiveItem.Key = MyToolKeys.SaveSharedLayout Then Return Nothing
+            If myGalleryActiveItem.Key = MyToolKeys.SavePersonalLayout Then Return Nothing
             If myGalleryActiveItem.Title = String.Empty Then Return Nothing
             Return myGalleryActiveItem
         End Function
