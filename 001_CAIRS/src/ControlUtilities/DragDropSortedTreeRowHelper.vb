@@ -157,7 +157,7 @@ Public Class DragDropSortedTreeRowHelper
 
     Private Sub UpdatePositionField(ByVal helper As DropTreeHelper, ByVal parentCollection As UltraDataRowsCollection _
                                     , ByVal fnPosition As String)
-        helper.UpdatePositionField(parentCollection, fnPosition, 100)
+        helper.UpdatePositionField(parentCollection, fnPosition, Me.m_e.SortIndexInterval)
         Return
     End Sub
 
