@@ -36,7 +36,7 @@ Public Class CompressedExportObject
                 If cell.Column.DataType Is GetType(Boolean) Then
                     oSb.Append(If(CBool(cell.Value) = True, "Yes", "No") & vbTab)
                 Else
-                    oSb.Append(cell.Text & vbTab)
+                    oSb.Append(System.Security.SecurityElement.Escape(cell.Text) & vbTab)
                 End If
             End If
 
