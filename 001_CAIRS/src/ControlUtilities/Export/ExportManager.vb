@@ -44,7 +44,7 @@ Namespace ControlUtilities.Export
 
         ''' <summary>
         ''' Created per PDF export and kept until FinalizePDFExport runs with allSectionsComplete
-        ''' set to True.
+        ''' set to True, or until the print dialog is cancelled.
         ''' </summary>
         Private m_dlgPrinter As System.Windows.Forms.PrintDialog
 
@@ -462,7 +462,7 @@ Namespace ControlUtilities.Export
 
 
             ' A new PrintDialog is created for every PDF export. It is disposed in
-            ' FinalizePDFExport when allSectionsComplete is True.
+            ' FinalizePDFExport when allSectionsComplete is True, or below when printing is cancelled.
             m_dlgPrinter = New System.Windows.Forms.PrintDialog()
 
             m_printInsteadOfExport = printInsteadOfExport
@@ -471,6 +471,9 @@ Namespace ControlUtilities.Export
             ' prompt and creates no document.
             If m_printInsteadOfExport Then
                 If ExportToPDF_ShowPrintDialog(m_dlgPrinter) <> System.Windows.Forms.DialogResult.OK Then
+                    m_dlgPrinter.Dispose()
+                    m_dlgPrinter = Nothing
+                    m_printInsteadOfExport = False
                     Return
                 End If
             End If
