@@ -257,6 +257,8 @@ Partial Public Class ExportableObject
                 writer.WriteEndElement()
             Next
         End If
+
+        Return True
     End Function
 
     ''' <summary>
@@ -825,7 +827,7 @@ Partial Public Class ExportableObject
         ' ********************************************************************
 
         Dim clLightGray As New Infragistics.Documents.Graphics.Pen(New Infragistics.Documents.Graphics.Color(System.Drawing.Color.LightGray), 1)
-        Dim clWhite As New Infragistics.Documents.Graphics.Pen(New Infragistics.Documents.Graphics.Color(System.Drawing.Color.LightGray), 1)
+        Dim clWhite As New Infragistics.Documents.Graphics.Pen(New Infragistics.Documents.Graphics.Color(System.Drawing.Color.White), 1)
 
         Dim myBand As Infragistics.Documents.Report.Band.IBand = mySection.AddBand
         myBand.Margins = New Infragistics.Documents.Report.Margins(0, 0, 5, 0)
@@ -925,13 +927,13 @@ Partial Public Class ExportableObject
                 Dim objText As Infragistics.Documents.Report.Text.IText = thisBand.AddText
                 objText.AddRichContent(hRow.RawText)
             Else
-                AddTextToPDF(thisBand.AddText, hRow.RawText, textStyleDefault)
                 textStyleDefault.Font.Name = hRow.Font.Name
                 textStyleDefault.Font.Size = hRow.Font.Size
                 textStyleDefault.Font.Bold = hRow.Font.Bold
                 textStyleDefault.Font.Italic = hRow.Font.Italic
                 textStyleDefault.Font.Underline = hRow.Font.Underline
                 textStyleDefault.Font.Strikeout = hRow.Font.Strikeout
+                AddTextToPDF(thisBand.AddText, hRow.RawText, textStyleDefault)
             End If
         Next
 
@@ -1261,6 +1263,10 @@ Partial Public Class ExportableObject
             ' stops at 100000 units and sets MaximumRecordsExceeded on the export manager.
             If totalExported >= 100000 AndAlso gridRowIndex > 0 Then
                 m_objExportManager.MaximumRecordsExceeded = True
+                If nextResult IsNot Nothing Then
+                    nextResult.EndInvoke(asyncResult).DataSet.Dispose()
+                    nextResult = Nothing
+                End If
                 Exit For
             End If
 
@@ -2208,7 +2214,7 @@ Partial Public Class ExportableObject
                         ' to be properly set.
                         ' ********************************************************************
                         ExportToExcel_StandardGrid_DoRows__ExportTree_FromRows(sheet, rowsInBand, bandProgress, uniqueBand, exportRowIndex, indentLevel, lstColumns)
-                        Exit For
+                        Return
 
                     End If
 
@@ -2229,7 +2235,13 @@ Partial Public Class ExportableObject
                         ' Exit the for statement if we have all the rows.  This will let
                         ' the table get filled out appropriately.
                         ' ********************************************************************
-                        If ExportToExcel__CheckIfAtMaxRows(exportRowIndex) Then Exit For
+                        If ExportToExcel__CheckIfAtMaxRows(exportRowIndex) Then
+                            If nextResult IsNot Nothing Then
+                                nextResult.EndInvoke(asyncResult).DataSet.Dispose()
+                                nextResult = Nothing
+                            End If
+                            Exit For
+                        End If
 
                         ' ********************************************************************
                         ' Go to the top of the For Each loop.
@@ -2366,7 +2378,7 @@ Partial Public Class ExportableObject
 
                     If Not AccessColumnAttributes.Any Then
                         Dim levelOneSettings = CreateColumnWidthsFromList(lstColumns)
-                        sheet.AdjustColumnWidth(levelOneSettings)
+                        AccessColumnAttributes = levelOneSettings
                     End If
 
                     ' ********************************************************************
@@ -2659,7 +2671,9 @@ Partial Public Class ExportableObject
 
         Dim cellText As String
         cellText = ReplaceInvalidExcelExportChars(gridRow.Description)
+        sheet.AddRow(Nothing)
         sheet.AddCell(cellText, CellStyles.DataWrapSub)
+        sheet.FinishRow()
 
     End Sub
 
