@@ -432,7 +432,12 @@ Public Class DropTreeHelper
             If fromRowManager Is managerCompare Then
                 Exit For
             End If
-            If managerCompare.RelatedDataRow(fnKeyFieldToCheck).ToString = fieldValue.ToString Then
+            Dim dataRowCompare As DataRow = managerCompare.RelatedDataRow
+            If dataRowCompare.RowState = DataRowState.Deleted Then
+                If dataRowCompare(fnKeyFieldToCheck, DataRowVersion.Original).ToString = fieldValue.ToString Then
+                    Return True
+                End If
+            ElseIf dataRowCompare(fnKeyFieldToCheck).ToString = fieldValue.ToString Then
                 Return True
             End If
         Next
