@@ -340,7 +340,7 @@ Partial Public Class UniqueGridTreeController
 
         Dim rowManager As New DeleteRowManager(Me.m_ultraGridControl)
 
-        rowManager.UndeleteSelectedRows(True)
+        Return rowManager.UndeleteSelectedRows(True)
 
     End Function
 
