@@ -256,7 +256,7 @@ Namespace ControlUtilities.GridTreeController
                     ' Worked example: rowIndex 100, block size 50, rows 100, 150 and 200 not yet
                     ' loaded and row 250 loaded gives 200 - 100 + 50 = 150 records, enough to fill
                     ' all three gaps in one request.
-                    modelChild.HashTable.Item("LoadOnDemand_BlockSizeOverwrite") = (lastRowIndexToRequest - rowIndex) + 50
+                    modelChild.HashTable.Item("LoadOnDemand_BlockSizeOverwrite") = (lastRowIndexToRequest - rowIndex) + loadOnDemandBlockSize
 
                 End If
 
@@ -483,7 +483,6 @@ Namespace ControlUtilities.GridTreeController
                 '       before validity checks have been completed, the cancel action below
                 '       should do a proper database rollback (!!!).
                 If e.Cancel = True Then
-                    rowManager.RelatedDataRow.Delete()
                     Exit Sub
                 End If
 
@@ -618,6 +617,7 @@ Namespace ControlUtilities.GridTreeController
 
                 ex.Data.Add("Row band key", band)
                 ex.Data.Add("Primary band key", primary)
+                Throw
 
             End Try
 
