@@ -223,14 +223,16 @@ Namespace ControlUtilities.GridTreeController
                                             modelInsert.HashTable("DataSet") = insertDataSet
                                             Dim gridDisplays As Displays
                                             Try
-                                                WinController.TransferControl(modelInsert)
+                                                WinController.TransferControlNoUI(modelInsert)
                                             Catch ex As Exception
                                                 ' A failed transfer is reported with a fixed
                                                 ' message, and the original exception is kept as the
                                                 ' inner exception.
                                                 Dim wrappedEx As New Exception("Unable to add value to drop-down", ex)
                                                 DisplayMessage.ShowErrorForm(m_ultraGridControl.FindForm(), wrappedEx, ExceptionMessageBoxSymbol.Error, "")
+                                                canAdd = False
                                             End Try
+                                            If canAdd Then
                                             ' The object array is positional. The drop-down
                                             ' table's first column must take the id and its second
                                             ' the display text, so for a typed "Blue" the row
@@ -243,6 +245,7 @@ Namespace ControlUtilities.GridTreeController
                                             ' to.
                                             gridDisplays.SetExtendedProperties(gridDataSet, e.DataErrorInfo.Cell.Band, m_ultraGridControl, False, 0, False, Nothing)
                                             e.DataErrorInfo.Cell.Value = newId
+                                            End If
                                         End If
                                     End If
                                     ' ExitEditMode with forceExit True and applyChanges False
@@ -271,13 +274,13 @@ Namespace ControlUtilities.GridTreeController
         End Sub
 
         Private Sub m_ultraGridControl_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles m_ultraGridControl.GotFocus
+            ' Setting the first active cell can move focus and raise GotFocus again. That
+            ' nested call returns at once instead of setting the cell a second time.
+            If m_inGotFocus Then
+                Return
+            End If
+            m_inGotFocus = True
             Try
-                ' Setting the first active cell can move focus and raise GotFocus again. That
-                ' nested call returns at once instead of setting the cell a second time.
-                If m_inGotFocus Then
-                    Return
-                End If
-                m_inGotFocus = True
                 UltraGridHelper.TrySetFirstActiveCell(m_ultraGridControl, False)
             Finally
                 m_inGotFocus = False
