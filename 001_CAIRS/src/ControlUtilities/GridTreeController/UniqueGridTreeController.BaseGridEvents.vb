@@ -347,6 +347,7 @@ Partial Public Class UniqueGridTreeController
 
         Dim associatedTableName As String = LoadDropdown_GetAssociatedTableNameForColumn(dCol)
         Dim schema As IClsDataDefinition = Unique.CAIRS.Common.Schema.Utility.GetDataDefinition(associatedTableName)
+        If schema Is Nothing Then Exit Sub    ' If no schema defined then this is a custom dropdown and nothing can be done here.
         Dim dbField As DBField = schema.DataFields(colKey)
 
 
