@@ -170,7 +170,7 @@ Namespace ControlUtilities.GridTreeController
       For Each dc As DataColumn In dtHost.Columns
         ' Compared as strings. DBNull and an empty string both give "", so changing one into the
         ' other is not a change.
-        If m_copyOfInitialValues(dc).ToString <> RelatedDataRow(dc).ToString Then
+        If m_copyOfInitialValues(dc).ToString <> RelatedDataRow(dc.Ordinal).ToString Then
           Return True
         End If
       Next
