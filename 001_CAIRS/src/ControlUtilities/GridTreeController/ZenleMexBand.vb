@@ -423,6 +423,22 @@ Public Class ZenleMexBand
 
     End Sub
 
+    Private Shared Function FindWholeColumnKey(text As String, colKey As String) As Integer
+        Dim idx As Integer = InStr(text, colKey, CompareMethod.Text)
+        While idx > 0
+            Dim idxAfter As Integer = idx + Len(colKey)
+            Dim okBefore As Boolean = (idx = 1) OrElse Not IsColumnKeyChar(text.Chars(idx - 2))
+            Dim okAfter As Boolean = (idxAfter > text.Length) OrElse Not IsColumnKeyChar(text.Chars(idxAfter - 1))
+            If okBefore AndAlso okAfter Then Return idx
+            idx = InStr(idx + 1, text, colKey, CompareMethod.Text)
+        End While
+        Return 0
+    End Function
+
+    Private Shared Function IsColumnKeyChar(c As Char) As Boolean
+        Return Char.IsLetterOrDigit(c) OrElse c = "_"c
+    End Function
+
     Private m_initSortIndicator As Boolean
     ''' <summary>
     ''' Only the first item of the stored ORDER BY clause gets an arrow; every other column gets
@@ -438,7 +454,7 @@ Public Class ZenleMexBand
         Else
             Dim initOrderBy As String = Unique.Utilities.StringManip.ObjectToCStr(Me.m_initialModelState.HashTable("OrderByClause"))
             Dim idxFirstComma As Integer = InStr(initOrderBy, ",")
-            Dim idxInStr As Integer = InStr(initOrderBy, gridCol.Key, CompareMethod.Text)
+            Dim idxInStr As Integer = FindWholeColumnKey(initOrderBy, gridCol.Key)
             Try
                 ' InStr is 1-based and returns 0 when not found. The Return below still runs the
                 ' Finally block, so the column is set to None.
