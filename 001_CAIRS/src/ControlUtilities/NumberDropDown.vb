@@ -310,9 +310,11 @@ Namespace ControlUtilities
                         m_cellToUpdate.SetValue(dirLineGuid, True)
                     End If
                 End If
-                m_cellToUpdate.EditorResolved.ExitEditMode(True, True)
-                m_cellToUpdate.Activated = False
-                m_cellToUpdate.Activate()
+                If Not Me.m_cellToUpdate Is Nothing Then
+                    m_cellToUpdate.EditorResolved.ExitEditMode(True, True)
+                    m_cellToUpdate.Activated = False
+                    m_cellToUpdate.Activate()
+                End If
                 RaiseEvent NumberSelectionChanged(Me, eventArgs)
 
             Catch ex As Exception
