@@ -79,8 +79,8 @@ Public Class DataFillManager
           m_dataFillFile = DirectCast(Me.Storage.DeserializeFromFile, DataFillFile)
         Catch ex As System.Exception
           ' A file that cannot be read is replaced by an empty DataFillFile in memory and the
-          ' error is kept in LoadDataException. The next SaveDataFillFile serializes that empty
-          ' file plus this screen's group.
+          ' error is kept in LoadDataException. SaveDataFillFile does not write while reading
+          ' fails with an I/O error; a file that reads but does not deserialize is replaced.
           m_loadDataException = ex
           If Main.DebugMode Then
             DisplayMessage.ShowErrorForm(Main.MenuFormMonitor.ActiveNavBar.FindForm(), New Exception("(Debug mode error)", ex))
@@ -264,13 +264,19 @@ Public Class DataFillManager
     ' Reload the file before writing so that groups other screens saved since construction are
     ' kept. Only this DisplayKey's entry is replaced, and m_dataFillDisplay is not reloaded, so
     ' the in-memory group wins for this screen.
+    m_loadDataException = Nothing
     LoadDataFillFile()
+    If TypeOf m_loadDataException Is System.IO.IOException Then
+      Throw New ApplicationException("The data fill file could not be read, so it was not saved.", m_loadDataException)
+    End If
 
     m_dataFillFile.DictDisplayKey(Me.DisplayKey) = m_dataFillDisplay
     Storage.SerializeToFile(m_dataFillFile)
   End Sub
 
   Public Function SaveLastFillData(ByVal ownerForm As Form) As Boolean
+
+    If m_dataFillDisplay Is Nothing Then Return Me.SaveFillData_DoSave(ownerForm, Nothing)
 
     ' The group exists from here on even if the save finds nothing to keep.
     If (m_dataFillDisplay.LastFill Is Nothing) Then
@@ -283,6 +289,8 @@ Public Class DataFillManager
   End Function
 
   Public Function SaveDefaultFillData(ByVal ownerForm As Form) As Boolean
+
+    If Me.m_dataFillDisplay Is Nothing Then Return Me.SaveFillData_DoSave(ownerForm, Nothing)
 
     ' Create the DefaultFill object if it does not already exist.
     If (Me.m_dataFillDisplay.DefaultFill Is Nothing) Then
@@ -506,11 +514,23 @@ Public Class DataFillManager
     End If
     df = New DataFillGroup()
 
+    Dim previous As DataFillGroup = Nothing
+    If Me.m_dataFillDisplay.CustomFill.ContainsKey(nameOfTemplate) Then
+      previous = Me.m_dataFillDisplay.CustomFill(nameOfTemplate)
+    End If
+
     ' Create or overwrite custom template.
     Me.m_dataFillDisplay.CustomFill(nameOfTemplate) = df
 
     ' Perform the template save.
-    Return Me.SaveFillData_DoSave(ownerForm, df)
+    If Me.SaveFillData_DoSave(ownerForm, df) Then Return True
+
+    If previous Is Nothing Then
+      Me.m_dataFillDisplay.CustomFill.Remove(nameOfTemplate)
+    Else
+      Me.m_dataFillDisplay.CustomFill(nameOfTemplate) = previous
+    End If
+    Return False
 
   End Function
 
