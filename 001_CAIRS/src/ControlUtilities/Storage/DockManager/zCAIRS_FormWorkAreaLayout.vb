@@ -93,6 +93,7 @@ Public Class Layout
 
     Public Shared Function DefaultLayoutToAdmin() As Boolean
         If Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Default Form Layout To Admin Layout", False) Then
+            Return True
         End If
         If HasPermissionToSaveLayout() = False Then
             Return True
