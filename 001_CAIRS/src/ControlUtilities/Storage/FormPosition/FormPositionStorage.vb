@@ -97,14 +97,19 @@ Namespace ControlUtilities.Storage.FormPosition
                     m_file.DictWindowPosition.Add(key, settings)
                 End If
                 ' Stored as the WPF enum's integer: Normal = 0, Minimized = 1, Maximized = 2.
-                ' Bounds are only updated in Normal, so a maximized window keeps its last normal
-                ' bounds.
+                ' For a maximized window, the bounds it had before maximizing are stored, taken
+                ' from RestoreBounds.
                 settings.WindowState = CInt(frm.WindowState)
                 If settings.WindowState = System.Windows.WindowState.Normal Then
                     settings.Width = frm.Width
                     settings.Height = frm.Height
                     settings.Left = frm.Left
                     settings.Top = frm.Top
+                Else
+                    settings.Width = frm.RestoreBounds.Width
+                    settings.Height = frm.RestoreBounds.Height
+                    settings.Left = frm.RestoreBounds.Left
+                    settings.Top = frm.RestoreBounds.Top
                 End If
                 ' Every save rewrites the whole file for all windows and forms.
                 m_storage.SerializeToFile(m_file)
