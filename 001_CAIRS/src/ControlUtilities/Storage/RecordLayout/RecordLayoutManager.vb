@@ -46,7 +46,7 @@ Namespace ControlUtilities.Storage.RecordLayout
                     newLayoutList.Add(newPackagedlayout)
                 Next
                 LayoutList = newLayoutList
-                If CurrentLayout IsNot Nothing Then
+                If CurrentLayout Is Nothing Then
                     CurrentLayout = Unique.Meta.Record.PackagedLayout.NewFromMain(e.HashTable("ReturnValue"), PrimarySchemaKey)
                 End If
 
