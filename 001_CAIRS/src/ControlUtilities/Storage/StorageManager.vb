@@ -131,9 +131,9 @@ Namespace ControlUtilities.Storage
         Public Sub SerializeToFile(ByVal objToSerialize As Object)
             ' serialize and store the item in isolated store
             Try
+                Dim ser As New Unique.Utilities.Serialize
+                Dim bytes() As Byte = ser.SerializeBinary(objToSerialize)
                 Using writer As System.IO.Stream = GetStreamWriter()
-                    Dim ser As New Unique.Utilities.Serialize
-                    Dim bytes() As Byte = ser.SerializeBinary(objToSerialize)
                     writer.Write(bytes, 0, bytes.Length)
                     writer.Flush()
                     writer.Close()
@@ -173,11 +173,11 @@ Namespace ControlUtilities.Storage
         End Function
 
         Public Sub SerializeToJSONFile(Of T)(ByVal objToSerialize As T)
+            Dim json As String = JsonConvert.SerializeObject(objToSerialize)
             Using writer As System.IO.Stream = GetStreamWriter()
                 ' Disposing the StreamWriter flushes the JSON and also closes the underlying
                 ' stream. Default Newtonsoft settings write no type names.
                 Using myStreamWriter As New System.IO.StreamWriter(writer)
-                    Dim json As String = JsonConvert.SerializeObject(objToSerialize)
                     myStreamWriter.Write(json)
                 End Using
             End Using
@@ -442,9 +442,9 @@ Namespace ControlUtilities.Storage
 
         Public Sub SerializeToFile(ByVal objToSerialize As Object)
             ' serialize and store the item in isolated store
+            Dim ser As New Unique.Utilities.Serialize
+            Dim bytes() As Byte = ser.SerializeBinary(objToSerialize)
             Using writer As System.IO.Stream = GetStreamWriter()
-                Dim ser As New Unique.Utilities.Serialize
-                Dim bytes() As Byte = ser.SerializeBinary(objToSerialize)
                 writer.Write(bytes, 0, bytes.Length)
                 writer.Flush()
             End Using
