@@ -511,7 +511,7 @@ Public Class TabListManager
     End Property
 
     Public Overridable Function NewRecord() As Boolean
-        EditRecord(Guid.Empty)
+        Return EditRecord(Guid.Empty)
     End Function
 
     Public ReadOnly Property DataSetForList As System.Data.DataSet
@@ -529,9 +529,9 @@ Public Class TabListManager
             DisplayMessage.Show("Please select an item to delete.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If
-        Dim ret As Boolean = ExecuteDeleteRecord(recordGuid, m_frmDetails, True)
+        Dim ret As Boolean = ExecuteDeleteRecord(recordGuid, frmOwner, showWarning)
         ' The list is reloaded only after a delete that succeeded.
-        If ret Then LoadList(SearchGuid)
+        If ret Then LoadList(m_searchGuid, m_searchGuidIsParentGuid, m_fieldNameProvidingParent)
         Return ret
     End Function
     Friend Overridable Function ExecuteDeleteRecord(ByVal recordGuid As Guid, ByVal ownerForm As Form, Optional ByVal showWarning As Boolean = True) As Boolean
