@@ -116,6 +116,7 @@ Namespace ControlUtilities
 
       Public Property SelectedBand() As ISearchBand Implements ISourceManager.SelectedBand
         Get
+          If m_lstBand.Count = 0 Then Return Nothing
           Return m_lstBand.Item(0)
         End Get
         Set(ByVal value As ISearchBand)
@@ -211,7 +212,7 @@ Namespace ControlUtilities
             If Not dctBands.TryGetValue(band.BandCaption, tb) Then
               bandIndex = bandIndex + 1
               tb = New TreeSearchBand(band, bandIndex)
-              dctBands.Add(tb.Caption, tb)
+              dctBands.Add(band.BandCaption, tb)
               m_lstBands.Add(tb)
             Else
               ' A later band with an existing caption joins that search band's RelatedDataBand
