@@ -108,9 +108,9 @@ Namespace ControlUtilities.WinGridUtility
                 ' ConfirmSelectionWithUser has already asked.
                 Dim success = gridRowToDelete.Delete(False)
 
-                ' Runs whether or not Delete succeeded. A row that was the band's pending add row
+                ' Runs only when Delete succeeded. A row that was the band's pending add row
                 ' must not stay registered there once it has been deleted.
-                If treeControllerRowManager IsNot Nothing AndAlso treeControllerRowManager Is treeControllerRowManager.RelatedBand.PendingAddRow Then
+                If success AndAlso treeControllerRowManager IsNot Nothing AndAlso treeControllerRowManager Is treeControllerRowManager.RelatedBand.PendingAddRow Then
                     treeControllerRowManager.RelatedBand.PendingAddRow = Nothing
                 End If
 
