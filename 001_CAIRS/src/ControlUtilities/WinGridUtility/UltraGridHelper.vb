@@ -299,9 +299,9 @@ Namespace ControlUtilities.WinGridUtility
                 For Each gCell In uRow.Cells
                     Dim dCol As DataColumn = dTable.Columns(gCell.Column.Key)
                     If dCol Is Nothing Then Continue For
-                    ' Columns that Properties.ColumnVisible reports as visible are skipped. Only
-                    ' the remaining columns are checked against their drop-down list.
-                    If Properties.ColumnVisible(dCol, True) Then Continue For
+                    ' Columns that Properties.ColumnVisible reports as not visible are skipped. Only
+                    ' the visible columns are checked against their drop-down list.
+                    If Not Properties.ColumnVisible(dCol, True) Then Continue For
                     'Seach the dropdown dv for current value
                     Dim dv As DataView = Nothing
                     Dim ValueListTableName As String = Properties.DropDownTableName(gCell.Column.Key)
