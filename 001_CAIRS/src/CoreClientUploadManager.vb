@@ -60,6 +60,13 @@ Public Class CoreClientUploadManager
         Dim storageManager = GetJSONData()
         If storageManager.FileExists() Then
             Try
+                If GetUploadInProgress() Then
+                    For Each item As FileElements In m_ListManager.ListOfUploadFiles
+                        If item.InvoiceGUID = VendorInvoiceGUID Then item.IsPaused = False
+                    Next
+                    SaveUploadFilesState()
+                    Exit Sub
+                End If
                 m_OnStartUp = False
                 Dim UploadList As CoreClientUploadManager = storageManager.DeserializeFromJSONFile(Of CoreClientUploadManager)()
                 If UploadList?.ListOfUploadFiles?.Any() Then
@@ -84,6 +91,15 @@ Public Class CoreClientUploadManager
     ''' m_OnStartUp makes the run cover all unpaused files across invoices, not one invoice.
     ''' </summary>
     Public Shared Sub ResumeUploadAtStartupIfNeeded(Optional vendorHelper As UploadFilesFromInvoice = Nothing)
+
+        ' A chain with a chunk in flight keeps the shared instance; the helper hears when it ends.
+        If GetUploadInProgress() AndAlso Not m_ListManager.m_IsPaused Then
+            If vendorHelper IsNot Nothing Then
+                If m_ListManager.m_vendorHelperLst Is Nothing Then m_ListManager.m_vendorHelperLst = New List(Of UploadFilesFromInvoice)()
+                m_ListManager.m_vendorHelperLst.Add(vendorHelper)
+            End If
+            Exit Sub
+        End If
 
         Dim storageManager = GetJSONData()
         If storageManager.FileExists() Then
@@ -292,6 +308,7 @@ Public Class CoreClientUploadManager
                     m_FrmStatus.ShowError(modelUpload.Exception)
                 End If
                 m_Exception = modelUpload.Exception
+                m_UploadInProgress = False
                 If fileInfo IsNot Nothing Then
                     Call CAIRS.VendorMediaUICode.FileUpdate.DoUpdateWithNewStatus(fileInfo, Status.Failed)
                 End If
@@ -301,7 +318,7 @@ Public Class CoreClientUploadManager
             Dim startByte As Long = CLng(modelUpload.HashTable.Item("UpdateKeys_UpdateNextStartByte"))
             Dim fileSize As Long = CLng(modelUpload.HashTable.Item("UpdateKeys_UpdateFileSize"))
             ' Floating division. For example, 1000 / 2500 * 100 gives "40%".
-            Dim percentBar As String = CInt(startByte / fileSize * 100) & "%"
+            Dim percentBar As String = If(fileSize = 0, 100, CInt(startByte / fileSize * 100)) & "%"
 
             If m_UploadInProgress Then
                 m_FrmStatus.UploadProgressText(invoiceNumber & ": Upload Status (" & percentBar & ")", fileInfo.FileName & vbCrLf & vbCrLf & percentBar & " Complete")
@@ -321,7 +338,7 @@ Public Class CoreClientUploadManager
 
             ' True only after the capped last chunk, when the next start byte has reached the file
             ' size.
-            If (startByte / fileSize) = 1 Then
+            If fileSize = 0 OrElse (startByte / fileSize) = 1 Then
 
                 ' Walks backwards so that RemoveAt does not shift entries that have not been
                 ' checked yet.
