@@ -96,7 +96,13 @@ Friend Class CosCosNameCorCorNameSynchronization
             End Try
             ' The filter quotes the new value. For example, a filter column ValueKEY and value
             ' 12 give "ValueKEY='12'".
-            drMatches = m_managedAmc.DisplayData.Tables(dropDownTableName).Select(Convert.ToString(differentIdColKey & "='") & Convert.ToString(value) & "'")
+            Try
+                drMatches = m_managedAmc.DisplayData.Tables(dropDownTableName).Select(Convert.ToString(differentIdColKey & "='") & Convert.ToString(value).Replace("'", "''") & "'")
+            Catch ex As System.Data.InvalidExpressionException
+                drMatches = Nothing
+            Catch ex As System.FormatException
+                drMatches = Nothing
+            End Try
 
             If Not drMatches Is Nothing AndAlso drMatches.Length > 0 Then
                 ' Only the first match is used, and any further matches are ignored.
