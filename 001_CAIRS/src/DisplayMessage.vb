@@ -61,7 +61,7 @@ Public Class DisplayMessage
         ' reads the setting before showing the dialog.
         Dim hide = Unique.Framework.SystemSetting.Data.ApplicationData.Settings?.GetBool("Hide Technical Details In Errors", False)
         Dim hideData As Boolean = hide.GetValueOrDefault(False)
-        Dim err As New ExceptionMessageBox(ex, ExceptionMessageBoxButtons.OK, icon)
+        Dim err As New ExceptionMessageBox(ex, buttons, icon)
         err.ShowToolBar = Not hideData
         err.Caption = msgHeader
         Return err.Show(Nothing)
@@ -69,8 +69,8 @@ Public Class DisplayMessage
     End Function
 
     ''' <summary>
-    ''' Shows plain text through the same ExceptionMessageBox used for errors. Here, unlike
-    ''' ShowErrorForm, the requested buttons are passed on to the box.
+    ''' Shows plain text through the same ExceptionMessageBox used for errors. Here, as in the
+    ''' buttons overload of ShowErrorForm, the requested buttons are passed on to the box.
     ''' </summary>
     Public Shared Function ShowMessage(ByVal owner As System.Windows.Forms.Form, _
                                     ByVal message As String, _
@@ -101,10 +101,10 @@ Public Class DisplayMessage
             ' Prompt that cannot be converted to String throws InvalidCastException before any
             ' handler runs.
             RaiseEvent MessageBoxShown(New DisplayMessageArgs With {.Message = CStr(Prompt), .Title = CStr(Title)})
-            ' Only the exact values OkOnly (0) and Information (64) count as OK-only. A combined
-            ' style such as Information Or YesNo (68), or a lone Critical (16), raises the event
-            ' and then shows the real MsgBox.
-            If Buttons = MsgBoxStyle.OkOnly OrElse Buttons = MsgBoxStyle.Information Then
+            ' Any style whose button part is OkOnly counts as OK-only, whatever icon flags are
+            ' added. A style such as Information Or YesNo (68) raises the event and then shows
+            ' the real MsgBox.
+            If (Buttons And (MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo)) = MsgBoxStyle.OkOnly Then
                 Return MsgBoxResult.Ok
             End If
         End If
@@ -481,6 +481,7 @@ ByVal caption As String) As DialogResult
         ' ShowDialog with a Nothing owner falls back to the active window as owner.
         If isDialog Then
             htmlBox.ShowDialog(owner)
+            htmlBox.Dispose()
         Else
             htmlBox.Show()
         End If
