@@ -8,9 +8,11 @@ Public Class DisplayMessageAsync
     Private WithEvents m_bgworker As System.ComponentModel.BackgroundWorker
 
     Public Sub ShowMessage(owner As Form, message As String, caption As String, ByVal icon As Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol, Optional ByVal buttons As Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons = ExceptionMessageBoxButtons.OK, Optional ByVal delay As Integer = 0)
-        m_bgworker = New System.ComponentModel.BackgroundWorker
+        Dim worker As New System.ComponentModel.BackgroundWorker
+        AddHandler worker.DoWork, AddressOf m_bgworker_DoWork
+        AddHandler worker.RunWorkerCompleted, AddressOf m_bgworker_RunWorkerCompleted
 
-        m_bgworker.RunWorkerAsync(New DisplayMessageAsyncArgs With {.Delay = delay, _
+        worker.RunWorkerAsync(New DisplayMessageAsyncArgs With {.Delay = delay, _
                                                                     .Callback = Sub() DisplayMessage.ShowMessage(owner, message, caption, icon, buttons)
                                                                           })
     End Sub
