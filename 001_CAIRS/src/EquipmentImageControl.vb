@@ -95,6 +95,7 @@ Public Class EquipmentImageControl
 
                         ' Set the value of our ImagePlaceHolder to the stream 
                         Dim streamImage As Bitmap = Image.FromStream(ms1)
+                        streamImage.Dispose()
                         ' Convert byte[] to Image
                         Dim converter As ImageConverter = New ImageConverter()
                         Dim base64Img As Image = converter.ConvertFrom(dto.Image)
@@ -201,11 +202,23 @@ Public Class EquipmentImageControl
             If Unique.Utilities.GuidHelper.TryCastGuid(btn.Name) <> Guid.Empty Then
                 Dim newGuid As Guid = Unique.Utilities.GuidHelper.ObjectToGuid(btn.Name)
                 m_NeedsDeleteList.Add(newGuid)
+            ElseIf m_ImageDictionary.ContainsKey(btn.Name) Then
+                m_NeedsInsertList.Remove(m_ImageDictionary(btn.Name))
             End If
 
             ' The button's parent is the whole tile group box, so this removes the thumbnail as
             ' well.
-            UltraGroupBox1.Controls.Remove(btn.Parent)
+            Dim tile As Control = btn.Parent
+            UltraGroupBox1.Controls.Remove(tile)
+            Dim btnFont As Font = btn.Font
+            For Each child As Control In tile.Controls
+                Dim pic As PictureBox = TryCast(child, PictureBox)
+                If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then
+                    pic.Image.Dispose()
+                End If
+            Next
+            tile.Dispose()
+            btnFont.Dispose()
         End If
     End Sub
 
@@ -213,6 +226,7 @@ Public Class EquipmentImageControl
         Dim pb As PictureBox = sender
         Dim frmImage As FrmEquipmentImage = New FrmEquipmentImage(m_ImageDictionary(pb.Name))
         frmImage.ShowDialog()
+        frmImage.Dispose()
     End Sub
 
     Private Function GetThumbnail(ByVal image As Image) As Image
