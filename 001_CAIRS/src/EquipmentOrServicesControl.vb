@@ -266,6 +266,7 @@ Public Class EquipmentOrServicesControl
     ''' </summary>
     Private Sub ResetBeforeLoad()
         m_dictLoadNumbers = Nothing
+        m_hsNumbersLoading.Clear()
 
         DisposeManageGrid()
         m_manageGrid = New CAIRS.UIHelper.AssignedEquipment.EquipmentBindingManager(Guid.Empty)
@@ -584,6 +585,7 @@ Public Class EquipmentOrServicesControl
         If m_dictLoadAppearance Is Nothing Then Return m_recordGuid
         For Each kvp In m_dictLoadAppearance
             If kvp.Value.Value = m_lastSelection Then
+                If kvp.Value.DirectoryInfo Is Nothing Then Return Guid.Empty
                 Return kvp.Value.DirectoryInfo.BilledAssignmentGuid
             End If
         Next
