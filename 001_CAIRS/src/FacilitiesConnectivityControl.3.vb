@@ -139,7 +139,7 @@ Partial Public Class FacilitiesConnectivityControl
 	''' </summary>
 	Private Sub AfterCrossCellUpdate_ConnectivityPathView(ByVal colName As String, ByVal cellUpdated As UltraGridCell)
 		If colName = ConnectivityPathList.Fields.ConnectionGUID.ToString Then
-			Dim connectionKey As Guid = CType(cellUpdated.Value, Guid)
+			Dim connectionKey As Guid = GuidHelper.ObjectToGuid(cellUpdated.Value)
 			Dim cableGuidCell As UltraGridCell = cellUpdated.Row.Cells(ConnectivityPathList.Fields.ConnectionPathGUID.ToString)
 			Dim tag As String = GetConnectionPathTag(cellUpdated)
 			' If the dropdown has not yet been displayed (edited/updated) then return it to their original empty settings (no guid) to reload properly
@@ -241,7 +241,7 @@ Partial Public Class FacilitiesConnectivityControl
 			With dtaTerminalApp.Rows(0)
 				cellUpdated.Row.Cells(ConnectivityPathList.Fields.terminalUsageKEY.ToString).Value = .Item(TerminalAppearanceList.Fields.ValueKEY.ToString)
 				cellUpdated.Row.Cells(ConnectivityPathList.Fields.terminalAppearanceKEY.ToString).Value = .Item(TerminalAppearanceList.Fields.terminalAppearanceKEY.ToString)
-				cellUpdated.Row.Cells(ConnectivityPathList.Fields.terminalPositionKEY.ToString).Value = .Item(TerminalAppearanceList.Fields.terminalPosition.ToString)
+				cellUpdated.Row.Cells(ConnectivityPathList.Fields.terminalPositionKEY.ToString).Value = .Item(TerminalAppearanceUsage.Fields.terminalPositionKEY.ToString)
 
 				cellUpdated.Row.Cells(ConnectivityPathList.Fields.terminalPositionKEY.ToString).ValueList = vllTerminalApp
 				cellUpdated.Row.Cells(ConnectivityPathList.Fields.terminalPositionKEY.ToString).Style = ColumnStyle.DropDownList
@@ -346,7 +346,7 @@ Partial Public Class FacilitiesConnectivityControl
 
 	''' <summary>
 	''' Each result table contributes only its first row. Two path rows with the same path key
-	''' would queue two models, and the second Hashtable.Add throws ArgumentException.
+	''' queue two models, and the later result replaces the earlier one in the hashtable.
 	''' </summary>
 	Private Sub UpdateInBindingPostInChildRows_PopulateResultsInRows(ByVal modelMain As ModelState, ByVal parentRow As UltraGridRow, ByVal fnPathGuid As String, ByVal fnInTerminalGuid As String)
 		' Create a hashtable of cable key to resulting datarow.
@@ -361,7 +361,7 @@ Partial Public Class FacilitiesConnectivityControl
 			If resultDT IsNot Nothing AndAlso resultDT.Rows.Count > 0 Then
 				' Keys are boxed Guids, and Hashtable matches them by value in the Contains
 				' lookup below.
-				htPathDR.Add(cableGuid, resultDT.Rows(0))
+				htPathDR(cableGuid) = resultDT.Rows(0)
 			End If
 		Next
 
