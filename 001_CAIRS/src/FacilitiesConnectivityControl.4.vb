@@ -286,6 +286,7 @@ Partial Public Class FacilitiesConnectivityControl
 
         End If
 
+        If e.Exception IsNot Nothing Then m_isLoaded = False
         grpContainer.Visible = e.Exception Is Nothing
         LoadException = e.Exception
 
