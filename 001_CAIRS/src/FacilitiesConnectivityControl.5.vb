@@ -232,7 +232,9 @@ Partial Public Class FacilitiesConnectivityControl
         If WinController.TransferControl(itemData, Me.FindForm, True) = False Then
             ' SkipChanges is cleared on every exit that follows the transfer, so the flag does not
             ' stay set for later saves.
-            DataViewModel.Data.SelectedItem.SkipChanges = False
+            If DataViewModel.Data.SelectedItem IsNot Nothing Then
+                DataViewModel.Data.SelectedItem.SkipChanges = False
+            End If
             Return False
         End If
 
