@@ -280,10 +280,13 @@ Partial Public Class FacilitiesConnectivityControl
                     Else
                         ' Delete returns False when the delete did not happen. The edit is then
                         ' cancelled so the value cannot change while rows below remain.
-                        If Not nextToLastRow.Delete(False) Then
-                            e.Cancel = True
-                            Exit Sub
-                        End If
+                        For intRowIndex As Int32 = parentRow.ParentCollection.Count - 1 To parentRow.Index + 1 Step -1
+                            nextToLastRow = parentRow.ParentCollection(intRowIndex)
+                            If Not nextToLastRow.Delete(False) Then
+                                e.Cancel = True
+                                Exit Sub
+                            End If
+                        Next
                     End If
 
                 End If
