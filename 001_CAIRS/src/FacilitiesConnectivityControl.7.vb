@@ -382,7 +382,7 @@ Partial Public Class FacilitiesConnectivityControl
         'OK, we are the first row associated with a parent, so we pop for our information.
         Dim fieldCableGuid As String = ConnectivityTerminalList.Fields.TerminalGUID.ToString
         Dim cellCableGuid As UltraGridCell = cellConnectGroup.Row.ParentRow.Cells(fieldCableGuid)
-        Dim cableGuid As Guid = CType(cellCableGuid.Value, Guid)
+        Dim cableGuid As Guid = GetGuidValueFromCell(cellCableGuid)
 
         If DropDownAlreadyLoaded(cellConnectGroup, cableGuid) Then
             Return
