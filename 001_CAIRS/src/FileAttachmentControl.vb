@@ -243,7 +243,7 @@ Public Class FileAttachmentControl
                 '' If the client cancels out of the file dlg, then exit the procedure (Nothing to do).
                 If String.IsNullOrEmpty(fileLocation) Then Exit Sub
                 '' Copy to the user-selected location
-                File.Copy(fullPath, fileLocation)
+                File.Copy(fullPath, fileLocation, True)
             Else
                 ''Check file exists
                 If Not File.Exists(fullPath) Then
@@ -369,10 +369,11 @@ Public Class FileAttachmentControl
                 ' bytes are expanded before writing.
                 Dim binaryFile As Byte() = NoteLibrary.DecompressFile(fileDTO)
                 ' FileInfo.Create truncates an existing file at this path.
-                Dim objStream As FileStream = objFile.Create
-                objStream.Write(binaryFile, 0, binaryFile.Length)
-                objStream.Flush()
-                objStream.Close()
+                Using objStream As FileStream = objFile.Create
+                    objStream.Write(binaryFile, 0, binaryFile.Length)
+                    objStream.Flush()
+                    objStream.Close()
+                End Using
             End If
 
             ' The written file is opened in both cases, including after a Save As.
@@ -662,11 +663,11 @@ Public Class FileAttachmentControl
 
         Dim fileName As String = dlgFile.FileName
 
-        ' The text after the last dot is used, for example "report.final.pdf" gives ".PDF". A name
-        ' with no dot gives the whole name. The test is a substring match against the whole filter
-        ' string, not against its entries one by one.
-        Dim typeOfFile As String = "." & GetExtension(fileName).ToUpper
-        If dlgFile.Filter.ToUpper.Contains(typeOfFile) = True Then
+        ' The text after the last dot is used, for example "report.final.pdf" gives "*.PDF". A name
+        ' with no dot gives the whole name. The test compares it with each entry of the filter
+        ' string one by one.
+        Dim typeOfFile As String = "*." & GetExtension(fileName).ToUpper
+        If Array.IndexOf(dlgFile.Filter.ToUpper.Split("|"c), typeOfFile) > -1 Then
             Return True
         End If
 
@@ -715,13 +716,13 @@ Public Class FileAttachmentControl
                 'If the extension is empty then do nothing
                 'If description doesnt contain extension then includes
                 If extensionTxt.Length > 0 Then
-                    ' This test is a substring check on the whole filter string built so far, IDs
-                    ' included.
-                    If Not description.ToUpper.Contains(extensionTxt.ToUpper) Then
+                    ' The pattern is compared with each entry of the filter string built so far,
+                    ' so "*.doc" is still added after "*.docx".
+                    If Array.IndexOf(description.ToUpper.Split("|"c), extensionTxt.ToUpper) = -1 Then
                         ' Each row adds a "description|pattern" pair, with the type's ID as the
                         ' description. For example, rows (1, "pdf") and (2, ".txt") give
                         ' "1|*.pdf|2|*.txt" once the leading "|" is removed. An extension already
-                        ' present anywhere in the string is skipped.
+                        ' listed is skipped.
                         description = description & "|" & id & "|" & extensionTxt
                     End If
                 End If
