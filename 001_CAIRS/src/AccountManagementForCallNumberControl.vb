@@ -245,6 +245,7 @@ Public Class AccountManagementForCallNumberControl
 
         ' A fresh binding object per load. Its settings are copied from this control's properties,
         ' so those must be set before LoadData.
+        ObjectHelper.DisposeExistingObject(Me.m_manageGrid)
         Me.m_manageGrid = New CAIRS.UIHelper.Account.Binding.BindAccountManagementByCallNumber
         Me.m_manageGrid.FrmMain = Me.FrmMain
         Me.m_manageGrid.WorkOrderInfo = Me.WorkOrderInfo
