@@ -362,12 +362,12 @@ Namespace ControlUtilities
             End Get
         End Property
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            MyBase.Dispose(disposing)
             If Not Me.disposedValue Then
                 If disposing Then
                     numberSelector.Dispose()
                 End If
             End If
+            MyBase.Dispose(disposing)
         End Sub
     End Class
 
