@@ -2267,7 +2267,7 @@ Partial Public Class ExportableObject
                         ' ********************************************************************
 
                         ExportToExcel_StandardGrid_DoRows__ExportTree_FromRows(sheet, rowsInBand, bandProgress, uniqueBand, exportRowIndex, indentLevel, lstColumns)
-                        Exit For
+                        Return
 
                     Else
 
