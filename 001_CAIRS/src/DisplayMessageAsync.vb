@@ -17,13 +17,17 @@ Public Class DisplayMessageAsync
                                                                           })
     End Sub
     Public Sub ShowErrorForm(owner As Form, ex As Exception, buttons As Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons, Optional ByVal icon As Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol = ExceptionMessageBoxSymbol.Error, Optional ByVal delay As Integer = 0)
-        m_bgworker = New System.ComponentModel.BackgroundWorker
-        m_bgworker.RunWorkerAsync(New DisplayMessageAsyncArgs With {.Delay = delay,
+        Dim worker As New System.ComponentModel.BackgroundWorker
+        AddHandler worker.DoWork, AddressOf m_bgworker_DoWork
+        AddHandler worker.RunWorkerCompleted, AddressOf m_bgworker_RunWorkerCompleted
+        worker.RunWorkerAsync(New DisplayMessageAsyncArgs With {.Delay = delay,
                                                                .Callback = Sub() DisplayMessage.ShowErrorForm(owner, ex, buttons, icon, "")})
     End Sub
     Public Sub ShowErrorForm(owner As Form, ex As Exception, Optional ByVal icon As Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol = ExceptionMessageBoxSymbol.Error, Optional ByVal delay As Integer = 0)
-        m_bgworker = New System.ComponentModel.BackgroundWorker
-        m_bgworker.RunWorkerAsync(New DisplayMessageAsyncArgs With {.Delay = delay,
+        Dim worker As New System.ComponentModel.BackgroundWorker
+        AddHandler worker.DoWork, AddressOf m_bgworker_DoWork
+        AddHandler worker.RunWorkerCompleted, AddressOf m_bgworker_RunWorkerCompleted
+        worker.RunWorkerAsync(New DisplayMessageAsyncArgs With {.Delay = delay,
                                                                .Callback = Sub() DisplayMessage.ShowErrorForm(owner, ex, icon, "")})
     End Sub
     Private Sub m_bgworker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles m_bgworker.DoWork
