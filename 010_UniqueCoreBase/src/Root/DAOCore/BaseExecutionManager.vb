@@ -151,6 +151,7 @@ Namespace Root.DAOCore
                 Return ExecuteReaderDisconnected(dataCommand)
             Else
                 ' Check connection
+                Dim reader As DbDataReader = Nothing
                 If dataCommand.Connection.State = ConnectionState.Closed Then
                     Try
                         ' Open connection
@@ -159,7 +160,8 @@ Namespace Root.DAOCore
                         DbCancel.SetCommand(dataCommand)
 
                         ' return reader
-                        Return dataCommand.ExecuteReader(CommandBehavior.CloseConnection)
+                        reader = dataCommand.ExecuteReader(CommandBehavior.CloseConnection)
+                        Return reader
 
                     Catch ex As Exception
                         ' Close connection if error occurred
@@ -171,7 +173,7 @@ Namespace Root.DAOCore
                     Finally
                         ' The command is cleared as soon as ExecuteReader returns, so the DbCancel
                         ' registration covers starting the query but not reading the rows.
-                        DbCancel.ClearCommand()
+                        ClearCommandOrCloseReader(reader)
 
 
                     End Try
@@ -181,11 +183,12 @@ Namespace Root.DAOCore
                     Try
 
                         DbCancel.SetCommand(dataCommand)
-                        Return dataCommand.ExecuteReader()
+                        reader = dataCommand.ExecuteReader()
+                        Return reader
 
                     Finally
 
-                        DbCancel.ClearCommand()
+                        ClearCommandOrCloseReader(reader)
 
 
                     End Try
@@ -210,12 +213,14 @@ Namespace Root.DAOCore
             cnx.Open()
 
             ' Execute reader
+            Dim reader As DbDataReader = Nothing
             Try
                 dataCommand.Connection = cnx
 
                 DbCancel.SetCommand(dataCommand)
 
-                Return dataCommand.ExecuteReader(CommandBehavior.CloseConnection)
+                reader = dataCommand.ExecuteReader(CommandBehavior.CloseConnection)
+                Return reader
 
             Catch ex As Exception
                 ' On failure the new connection is disposed and detached, and the error is
@@ -225,11 +230,24 @@ Namespace Root.DAOCore
                 Throw New DataException(ex.Message, ex)
 
             Finally
-                DbCancel.ClearCommand()
+                ClearCommandOrCloseReader(reader)
 
             End Try
 
         End Function
+
+        ''' <summary>
+        ''' Clears the cancel registration; when that reports a pending cancel, the reader just
+        ''' opened is closed before the error goes on, so it is not lost open.
+        ''' </summary>
+        Private Shared Sub ClearCommandOrCloseReader(reader As DbDataReader)
+            Try
+                DbCancel.ClearCommand()
+            Catch
+                If reader IsNot Nothing Then reader.Dispose()
+                Throw
+            End Try
+        End Sub
 
 
 #End Region
