@@ -38,6 +38,24 @@ namespace Infragistics.Tests
         }
 
         [Fact]
+        public void SelectingARadialNeedleOnATimeAxis_ShowsItsTimeSpanPrecision()
+        {
+            using (Form form = new Form())
+            {
+                SelectionTab tab = new SelectionTab();
+                form.Controls.Add(tab);
+                form.Show();
+                RadialGaugeScale scale = new RadialGaugeScale { Axis = new TimeAxis() };
+                RadialGaugeNeedle needle = new RadialGaugeNeedle { Scale = scale, Value = new System.DateTime(2026, 1, 5), Precision = System.TimeSpan.FromMinutes(5) };
+
+                tab.Element = needle;
+
+                Assert.Equal("0:0:5:0", Find<TimeSpanEditor>(tab, "needlePrecisionSpan").Text);
+                Assert.False(tab.SuspendUpdates);
+            }
+        }
+
+        [Fact]
         public void EditingAScaleEditor_WritesTheScaleAndRaisesValueChanged()
         {
             using (Form form = new Form())
