@@ -96,7 +96,7 @@ namespace Unique.CAIRS.Repairs.v213xx
                         List<SchemaTableViewChange> changes = new List<SchemaTableViewChange>();
                         if (_RenameDateToUse != DateTime.MinValue)
                         {
-                            changes = metadata.Table.ChangesList.Where(x => x.DateChanges.Date >= _RenameDateToUse)
+                            changes = metadata.Table.ChangesList.Where(x => x.DateChanges.Date >= _RenameDateToUse.Date)
                             .OrderBy(x => x.DateChanges)
                             .ToList();
                         }
