@@ -217,7 +217,7 @@ namespace Unique.CAIRS
         public static string GetCurrentVersion()
         {
             var version = CairsSqlServerDB.Record<Unique.Lib.Model.Display.Version>.FirstOrDefault("where 1=1");
-            return version.Version_Number;
+            return version?.Version_Number;
 
         }
     }
