@@ -106,7 +106,7 @@ namespace CairsLibraries.Tests
         }
 
         [Fact]
-        public void SetDumpWithoutCompletionHandlerReportsFailure()
+        public void SetDumpWithoutCompletionHandlerQueuesTheStation()
         {
             var log = new List<string>();
             var dump = Run(new AvayaSetDump(), log);
@@ -114,9 +114,8 @@ namespace CairsLibraries.Tests
 
             var response = dump.DoRequest(false);
 
-            Assert.False(response.Success);
-            Assert.IsType<NullReferenceException>(response.Exception);
-            Assert.Contains(log, l => l.Contains("Error during switch request"));
+            Assert.True(response.Success, response.Exception?.ToString());
+            Assert.Equal(new[] { "1234" }, dump.SwitchSetsReadyToSync.Select(s => s.Extension));
         }
     }
 }
