@@ -41,6 +41,27 @@ namespace Unique.CAIRS.Tests
         }
 
         [Fact]
+        public void AnEntryThatFailsValidationDoesNotDropTheValidEntriesAfterIt()
+        {
+            using (var db = new ToolDatabase())
+            {
+                ToolDatabase.Execute(db.ConnectionString, @"CREATE TABLE [SystemMetadataMain] ([MetadataCategory] tinyint NOT NULL, [MetadataKey] nvarchar(150) NOT NULL,
+                    [Caption] nvarchar(250) NULL, [JSONStandard] nvarchar(max) NULL, [JSONCustom] nvarchar(max) NULL, [IsLimitByProfile] bit NOT NULL DEFAULT 0,
+                    PRIMARY KEY ([MetadataCategory], [MetadataKey]))");
+                DAOSettings.OverrideConnectionString = db.ConnectionString;
+                var bad = MetaJSONStorage.NewInit();
+                bad.PrimaryList.Add(new MainDTOBasic { MetadataCategory = (byte)SystemMetadataCategory.DbSchema, MetadataKey = "Site", Caption = "Site", JSONStandard = "not json", JSONCustom = "" });
+                var good = MetaJSONStorage.DeserializeToListOfJSON(MenuFile("Orders"))[0];
+                string upload = Builder.SerializeObject(new List<MetaJSONStorage> { bad, good });
+
+                WebActions.MetadataForImport result = WebActions.ValidateNonSchemaMetadata(new List<MetaImport> { new MetaImport { Name = "upload.json", Json = upload } });
+
+                Assert.Equal(ImportMetadata.ResultFailed, result.ResultSet.Tables[0].Rows.Single().Data[0]);
+                Assert.Equal(new[] { "Orders" }, result.ParsedMetadata.OtherMetadata.PrimaryList.Select(r => r.MetadataKey));
+            }
+        }
+
+        [Fact]
         public void AStoredUploadIsMergedAndItsProgressIsLeftForTheClient()
         {
             using (var db = new ToolDatabase())
