@@ -151,11 +151,11 @@ namespace CyveVik
 		{
 			get
 			{
-				// _client is null until Connect has run, so reading this earlier throws.
+				// _client is null until Connect has run, so reading this earlier gives false.
 				if (ConnectThroughBypassBox)
-					return this.BypassConnected && _client.IsConnected;
+					return this.BypassConnected && _client != null && _client.IsConnected;
 				else
-					return _client.IsConnected;
+					return _client != null && _client.IsConnected;
 			}
 		}
 
