@@ -167,7 +167,7 @@ Public Class Frm411TemplateColumnMapDetail
         Dim nRow As DataRow
         Dim DataRow As DataRow
         dtColMap.Columns.Add(fld411Guid)
-        dtColMap.Columns.Add(fldIndex)
+        dtColMap.Columns.Add(fldIndex, GetType(Integer))
         dtColMap.Columns.Add(fldTName)
         dtColMap.Columns.Add(fldFName)
         dtColMap.Columns.Add(fldCName)
@@ -180,7 +180,7 @@ Public Class Frm411TemplateColumnMapDetail
                 If Not ColumnRow.Cells(fldFName).Value.ToString = String.Empty Then
                     nRow = dtColMap.NewRow
                     nRow(fld411Guid) = ColumnRow.Cells(fld411Guid).Value.ToString
-                    nRow(fldIndex) = ColumnRow.Cells(fldIndex).Value.ToString
+                    nRow(fldIndex) = ColumnRow.Cells(fldIndex).Value
                     nRow(fldTName) = ColumnRow.Cells(fldTName).Value.ToString
                     nRow(fldFName) = ColumnRow.Cells(fldFName).Value.ToString
                     nRow(fldCName) = ColumnRow.Cells(fldCName).Value.ToString
@@ -190,8 +190,8 @@ Public Class Frm411TemplateColumnMapDetail
             End If
         Next
 
-        ' The columns were added without a type, so they are strings and sort as text. For
-        ' example, indexes 1, 2 and 10 come out as 1, 10, 2.
+        ' The index column is typed as Integer, so it sorts by number. For
+        ' example, indexes 1, 2 and 10 come out as 1, 2, 10.
         dtColMap.DefaultView.Sort = fldIndex
         Return dtColMap.DefaultView.ToTable
     End Function
