@@ -246,6 +246,7 @@ Partial Public Class FrmAS5300Detail
                 ' A new set replaces the whole model row with the converted DTO. An existing set
                 ' only merges the fields named in the DefaultFields overwrite group into the
                 ' current row.
+                If newDtoVoip IsNot Nothing Then newDtoVoip.SwitchGUID = m_tdmToAs5300Details.VoipData.SwitchGuid
                 ReplaceExistingDtoWithConvertedDtoInModelState(newDtoVoip)
             Else
                 Dim overwriteFields = m_tdmToAs5300AssociatedData.GetOverwriteFieldsByFieldGroupName(Unique.SwitchAPI.Foundation.Switch.TdmToVoipConversion.Schema.AS5300.GroupNames.Main_.ToString)
@@ -269,6 +270,7 @@ Partial Public Class FrmAS5300Detail
 
             Dim newDtoVoip As AS5300Phone.DTOBasic = m_tdmToAs5300AssociatedData.As5300Phone
 
+            If newDtoVoip IsNot Nothing Then newDtoVoip.SwitchGUID = autoFillDetails.VoipData.SwitchGuid
             ReplaceExistingDtoWithConvertedDtoInModelState(newDtoVoip)
 
             CleanupAfterAssociationsHaveBeenSet(newDtoVoip, autoFillDetails.VoipData.SwitchGuid)
@@ -508,6 +510,7 @@ Partial Public Class FrmAS5300Detail
             ElseIf result = Windows.Forms.DialogResult.Yes Then
                 'EM-327
                 'even if save has issues with connectivity it should not keep on popping up
+                SaveDetails()
             End If
         End If
 
