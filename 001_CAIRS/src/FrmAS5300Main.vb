@@ -65,6 +65,7 @@ Partial Public Class FrmAS5300Main
 #Region "Form Specific Management Functions"
 
     Private WithEvents m_ListRelatedOrders As frmListRelatedOrdersAndTroubles
+    Private m_ListRelatedOrdersGuid As Object
 
     Protected Overrides Sub ManageCustomActions(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
         Dim tool As ToolBase = e.Tool
@@ -106,11 +107,17 @@ Partial Public Class FrmAS5300Main
     End Function
 
     ''' <summary>
-    ''' The list is built once and reused. If LoadData fails it is disposed and cleared, so the next
-    ''' click tries again.
+    ''' The list is reused while it belongs to the same record; another record disposes it and builds
+    ''' a new one. If LoadData fails it is disposed and cleared, so the next click tries again.
     ''' </summary>
     Private Sub ShowRelatedTandO()
+        If m_ListRelatedOrders IsNot Nothing AndAlso Not Object.Equals(m_ListRelatedOrdersGuid, m_frmDetails.GuidFieldValue) Then
+            m_ListRelatedOrders.Dispose()
+            m_ListRelatedOrders = Nothing
+        End If
+
         If m_ListRelatedOrders Is Nothing Then
+            m_ListRelatedOrdersGuid = m_frmDetails.GuidFieldValue
             m_ListRelatedOrders = New frmListRelatedOrdersAndTroubles(m_frmDetails.GuidFieldValue)
             m_ListRelatedOrders.MdiParent = Me
             If Not m_ListRelatedOrders.LoadData(m_frmDetails.GuidFieldValue) Then
