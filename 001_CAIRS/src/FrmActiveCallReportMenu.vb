@@ -88,7 +88,7 @@ Public Class FrmActiveCallReportMenu
     Public Overrides Sub LoadData()
         Dim model As ModelState
 
-        model = New ModelState("BuildingType.LIST")
+        model = New ModelState("ActiveCallReport.LIST")
         ' The grid loads on demand in blocks of 35 rows. Both block-size keys are set so the
         ' overwrite value matches the block size.
         model.HashTable.Item("LoadOnDemand_Request") = True
