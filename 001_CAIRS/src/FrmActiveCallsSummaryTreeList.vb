@@ -14,6 +14,7 @@ Public Class FrmActiveCallsSummaryTreeList
     Private m_OrganizationGUID As Guid
     Private m_ExtensionNumber As String
     Private m_siteGUID As Guid
+    Private m_refreshChildSearchGroup As Action
 
 #End Region
 
@@ -93,6 +94,9 @@ Public Class FrmActiveCallsSummaryTreeList
         Dim paramList As New List(Of Utilities.UniqueModelStateItem)
         ' Built at load time, so property values set before LoadList apply to the top rows.
         paramList.Add(New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False))
+        If m_refreshChildSearchGroup IsNot Nothing Then
+            m_refreshChildSearchGroup()
+        End If
         paramList.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", Schema.CallRecord.Fields.Call_Type.ToString(), DbType.String, False))
         Return MyBase.LoadList(paramList)
     End Function
@@ -106,9 +110,15 @@ Public Class FrmActiveCallsSummaryTreeList
         ' Passes the parent row's call type so each child band lists only calls of that type.
         childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", callTypeGroupField, DbType.String, False))
         childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem(callTypeGroupField, callTypeGroupField))
-        ' Built once, when the controller is created. Properties changed afterwards affect the top
-        ' rows but not the children, which keep this group.
-        childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False))
+        ' Built when the controller is created and rebuilt on each LoadList, so the children use the
+        ' same filters as the top rows.
+        Dim childSearchGroupItem As New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False)
+        childBand.ParentRowSearchColumns.Add(childSearchGroupItem)
+        m_refreshChildSearchGroup = Sub()
+                                        childBand.ParentRowSearchColumns.Remove(childSearchGroupItem)
+                                        childSearchGroupItem = New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False)
+                                        childBand.ParentRowSearchColumns.Add(childSearchGroupItem)
+                                    End Sub
 
         treeController.PrimaryBand.SearchByChildBand = True
     End Sub
