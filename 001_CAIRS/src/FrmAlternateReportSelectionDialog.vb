@@ -84,7 +84,7 @@ Public Class FrmAlternateReportSelectionDialog
         ' The filter is handed to the controller under the key "SearchController_SearchGroup",
         ' together with the template action set.
         Me.TreeController.SwapCelltoRow = True
-        Dim p_searchGroup As Search.Group = New Search.Group(Search.SearchOperator.And)
+        Dim p_searchGroup As Search.Group = New Search.Group(Search.SearchOperator.Or)
         Dim p_field As String = SchTemplate.Fn(ReportConfigurationMain.Fields.System_Category, False)
         p_searchGroup.AddItemToSearch(New Search.Item(p_field, "=", ReportType, DbType.Byte, "", Search.SimpleSqlFunctionType.None))
         Select Case ReportType
