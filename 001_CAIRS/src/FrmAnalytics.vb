@@ -77,8 +77,10 @@ Public Class FrmAnalytics
             'Get response
             Dim response As HttpWebResponse = DirectCast(loHttp.GetResponse(), HttpWebResponse)
 
-            Dim reader As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
-            Dim output As String = reader.ReadToEnd()
+            Dim output As String
+            Using reader As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
+                output = reader.ReadToEnd()
+            End Using
 
             ' The body is deserialized before the status is checked, so an unparsable body goes to
             ' the Catch even on non-OK statuses.
@@ -106,8 +108,7 @@ Public Class FrmAnalytics
     End Sub
 
     ''' <summary>
-    ''' Returns Nothing when the transfer fails, so the caller's Customer access throws into its
-    ''' Catch.
+    ''' Rethrows when the transfer fails, so the caller's Catch reports the original error.
     ''' </summary>
     Private Function GetAnalyticInfo() As AnalyticInfo
 
@@ -119,7 +120,7 @@ Public Class FrmAnalytics
             Return model.HashTable("AnalyticInfo")
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -170,14 +171,15 @@ Public Class FrmAnalytics
 
     End Function
 
-    Private Sub DownloadAnalyticsButton_Click(sender As Object, e As EventArgs) Handles DownloadAnalyticsButton.Click
+    Private Async Sub DownloadAnalyticsButton_Click(sender As Object, e As EventArgs) Handles DownloadAnalyticsButton.Click
         If HasCustomerName() Then
             Dim progress = New Progress(Of Status)(AddressOf ReportProgress)
             Dim downloadTask = Task.Run(Function() DownloadAnalyticData(progress))
-            ' Result blocks the UI thread until the bundle is gathered, so posted status updates
-            ' are applied only afterwards. A failed gather yields Nothing, and DownloadBundle's
-            ' Catch shows the resulting error in red.
-            DownloadBundle(downloadTask.Result)
+            ' Awaiting keeps the UI thread free while the bundle is gathered, so posted status
+            ' updates are applied as they arrive. A failed gather yields Nothing and has already
+            ' shown its error in red, so nothing is downloaded.
+            Dim bundle = Await downloadTask
+            If bundle IsNot Nothing Then DownloadBundle(bundle)
         End If
 
     End Sub
@@ -226,6 +228,7 @@ Public Class FrmAnalytics
 
     Private Async Sub SendAnalyticData(progress As IProgress(Of Status))
         Dim bundle = Await Task.Run(Function() GetAnalyticBundle(progress))
+        If bundle Is Nothing Then Return
         Await Task.Run(Sub() SendDataToUnique(bundle, progress))
     End Sub
 
@@ -238,6 +241,7 @@ Public Class FrmAnalytics
             status.Message = "Gathering data..."
             progress.Report(status)
             WinController.TransferControl(model)
+            status = New Status
             status.Message = "Returning data..."
             progress.Report(status)
 
@@ -247,6 +251,7 @@ Public Class FrmAnalytics
             Return bundleData
         Catch ex As Exception
             Dim exception As Exception = ex
+            status = New Status
             status.Message = exception.Message
             status.TextColor = Color.Red
             progress.Report(status)
@@ -262,8 +267,7 @@ Public Class FrmAnalytics
 
         Try
             Dim data = New ZippedData
-            ' A failed gather leaves bundle as Nothing. This line then throws and the Catch
-            ' reports it in red.
+            ' A bundle of Nothing makes this line throw, and the Catch reports it in red.
             data.ZippedBundle = bundle.ZippedBundle
             Dim json = JsonConvert.SerializeObject(data)
 
@@ -285,9 +289,12 @@ Public Class FrmAnalytics
             'Get response
             Dim response As HttpWebResponse = DirectCast(loHttp.GetResponse(), HttpWebResponse)
 
-            Dim reader As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
-            Dim output As String = reader.ReadToEnd()
+            Dim output As String
+            Using reader As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
+                output = reader.ReadToEnd()
+            End Using
 
+            status = New Status
             If response.StatusCode = HttpStatusCode.OK Then
                 status.Message = "Data upload complete"
                 status.TextColor = Color.Green
@@ -299,6 +306,7 @@ Public Class FrmAnalytics
             End If
         Catch ex As Exception
             Dim exception As Exception = ex
+            status = New Status
             status.Message = exception.Message
             status.TextColor = Color.Red
             progress.Report(status)
