@@ -24,7 +24,7 @@ Public Class FrmAs5300DefaultPassword
         ElseIf String.IsNullOrEmpty(pass2) Then
             MessageBox.Show("Please confirm the password.")
             txtPasswordConfirm.Focus()
-        ElseIf pass1.ToUpper <> pass2.ToUpper Then
+        ElseIf Not String.Equals(pass1, pass2, StringComparison.Ordinal) Then
             MessageBox.Show("Your password and password confirmation do not match.  Please ensure both passwords match.")
             txtPassword.Text = String.Empty
             txtPasswordConfirm.Text = String.Empty
