@@ -232,16 +232,16 @@ Public Class FrmAssignedInvMenu
 
                 level1Band.Summaries.Add("TTotals", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(0), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
                 level1Band.Summaries.Add("TCount", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(countColonIdColumnName), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
-                level1Band.Summaries.Add("TOneTime", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(oneTime), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
-                level1Band.Summaries.Add("TRecur", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(recur), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
-                level1Band.Summaries.Add("TQty", Infragistics.Win.UltraWinGrid.SummaryType.Count, level1Band.Columns(qty), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
+                level1Band.Summaries.Add("TOneTime", Infragistics.Win.UltraWinGrid.SummaryType.Sum, level1Band.Columns(oneTime), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
+                level1Band.Summaries.Add("TRecur", Infragistics.Win.UltraWinGrid.SummaryType.Sum, level1Band.Columns(recur), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
+                level1Band.Summaries.Add("TQty", Infragistics.Win.UltraWinGrid.SummaryType.Sum, level1Band.Columns(qty), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
 
                 level1Band.Summaries("TTotals").DisplayFormat = "Totals"
                 level1Band.Summaries("TTotals").Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
                 level1Band.Summaries("TCount").DisplayFormat = "{0}"
                 level1Band.Summaries("TOneTime").DisplayFormat = "{0:c}"
                 level1Band.Summaries("TRecur").DisplayFormat = "{0:c}"
-                level1Band.Summaries("TQty").DisplayFormat = "{0:c}"
+                level1Band.Summaries("TQty").DisplayFormat = "{0}"
             End If
         End Sub
     End Class
