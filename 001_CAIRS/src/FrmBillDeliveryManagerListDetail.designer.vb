@@ -191,6 +191,10 @@ Partial Class FrmBillDeliveryManagerListDetail
         Me.Controls.Add(Me._FrmGenericListDetailsAutoHideControl)
         Me.Controls.Add(Me.WindowDockingArea2)
         Me.Controls.Add(Me.WindowDockingArea1)
+        Me.Controls.Add(Me._FrmGenericListDetailsUnpinnedTabAreaTop)
+        Me.Controls.Add(Me._FrmGenericListDetailsUnpinnedTabAreaBottom)
+        Me.Controls.Add(Me._FrmGenericListDetailsUnpinnedTabAreaLeft)
+        Me.Controls.Add(Me._FrmGenericListDetailsUnpinnedTabAreaRight)
         Me.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Name = "FrmBillDeliveryManagerListDetail"
         Me.Text = "Bill Delivery Manager"
