@@ -450,6 +450,7 @@ Public Class FrmBillingAccountDetail
                     Me.m_newSubscriber = False
                     Return True
                 End If
+                Return False
             End If
         Else
             'existing subscriber Being updated.ALSO we need to check to make sure the associatoin to the account didn't change. if it did, we'l probably want to modify it here
@@ -601,5 +602,6 @@ Public Class FrmBillingAccountDetail
                 UnlockRecord(amcSubscriberInfo.ModelState, result)
             End If
         End If
+        Return result
     End Function
 End Class
