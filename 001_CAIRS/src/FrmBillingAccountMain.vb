@@ -622,7 +622,7 @@ Public Class FrmBillingAccountMain
                     "Save changes now?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
                     System.Windows.Forms.DialogResult.No Then Exit Sub
 
-            FrmDetails.SaveDetails(True, True)
+            If Not FrmDetails.SaveDetails(True, True) Then Exit Sub
         End If
 
         Dim runBill As New Frm_BillExecute
@@ -713,7 +713,7 @@ Public Class FrmBillingAccountMain
                     ' LoadList then runs again so the inserted row appears.
                     If m_frmAuthListDetails Is Nothing Then ShowAuthCodes()
 
-                    m_frmAuthListDetails.LoadList()
+                    If m_frmAuthListDetails IsNot Nothing Then m_frmAuthListDetails.LoadList()
 
                 End If
 
@@ -924,6 +924,7 @@ Public Class FrmBillingAccountMain
         ' The status list is opened first so its CloseCallBack exists to be bound to the new
         ' status form.
         ShowManageStatusAccount()
+        If m_frmAccountStatus Is Nothing Then Exit Sub
 
         Dim frm As New FrmManageStatusMain(AddressOf m_frmAccountStatus.CloseCallBack)
         ' Guid.Empty asks for a new status record. The account GUID is read from the details
