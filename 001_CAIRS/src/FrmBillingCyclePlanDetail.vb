@@ -173,6 +173,7 @@ Public Class FrmBillingCyclePlanDetail
     Private Function UpdatePendingChangesFromGrid(ByVal showError As Boolean) As Boolean
         Try
             m_grdPlan.UpdateData()
+            m_grdProperties.UpdateData()
         Catch ex As Exception
             If showError Then
                 DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
