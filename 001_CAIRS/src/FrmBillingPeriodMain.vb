@@ -172,7 +172,6 @@ Public Class FrmBillingPeriodMain
 		If Me.IsDisposed Then Return
 		If e.Exception IsNot Nothing Then Exit Sub
 		InitCallBack()
-		doesSaveChangesPrompt = False
 	End Sub
 
 	Protected Overrides Function CreateDetailsForm() As FrmGenericEditDetails
