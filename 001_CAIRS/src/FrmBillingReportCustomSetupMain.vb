@@ -43,7 +43,7 @@ Public Class FrmBillingReportCustomSetupMain
 
         ' The action class and toolbar settings come from Shared functions because they are needed
         ' by the base constructor, before any instance field exists.
-        MyBase.New(p_callBack, GetActionClass(), Settings(displayOption), Nothing)
+        MyBase.New(p_callBack, GetActionClass(), Settings(displayOption), deleteFunction)
 
 
         ' This call is required by the Windows Form Designer.
