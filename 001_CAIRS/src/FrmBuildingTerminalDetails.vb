@@ -603,6 +603,7 @@ Public Class FrmBuildingTerminalDetails
             ' Fields of a Deleted DataRow cannot be read, so such rows would fail when the menu
             ' text is built.
             If dr.RowState = DataRowState.Deleted Then Continue For
+            If dr Is e.RowManagerForClickedRow.RelatedDataRow Then Continue For
             ssm.Add(New MenuItemTerminalMerge(dr, schTerminal))
         Next
 
@@ -650,9 +651,9 @@ Public Class FrmBuildingTerminalDetails
 
             ' The merge is a single server action keyed by the two terminal GUIDs below.
             Dim mdlst As New ModelState("Terminal.DELETE.Merge")
-            'The terminal to remove is listed as the terminal guid
+            'The terminal to keep (the one selected in the grid) is listed as the guid
             mdlst.HashTable("GUID") = msiClickedTerminal.FieldGuid
-            'The terminal to keep and transfer all data from the removed terminal to is listed as the terminal guid
+            'The terminal to remove and transfer all data from (the one clicked in the menu) is listed as the terminal guid
             mdlst.HashTable("TerminalGUID") = msiClickedMerge.FieldGuid
 
             ' On success the parent form reloads to show the merged result. On failure the errors
