@@ -187,9 +187,9 @@ Public Class FrmBulkChangeAssociation
                 End If
 
                 Dim depFld As DependencyFieldDefinition = Nothing
-                ' Global definitions are checked before the target's own here.
-                If BulkChangeUtil.GlobalDependencyFieldDefinition.TryGetValue(fld, depFld) OrElse
-                        Me.BulkChangeUtil.BulkChangeDefinition(Me.BulkChangeMain.TargetKey).DependencyFieldDefinitions.TryGetValue(fld, depFld) Then
+                ' The target's own definition is checked first, then the global one.
+                If Me.BulkChangeUtil.BulkChangeDefinition(Me.BulkChangeMain.TargetKey).DependencyFieldDefinitions.TryGetValue(fld, depFld) OrElse
+                        BulkChangeUtil.GlobalDependencyFieldDefinition.TryGetValue(fld, depFld) Then
                     If allowRecurse Then
                         ' Only one level is expanded. In the nested call a field that has its own
                         ' dependency definition is neither expanded nor added, so it drops out of
