@@ -85,7 +85,8 @@ Public Class FrmBulkChangeMain
             ' Keys compare on OriginalFieldName and TableName only, so a probe DTO with just those
             ' two set finds the match.
             m_dictCustomFieldNameLookup = New CompositeDictionary(Of DTOBasic, String)(Function(x) x.OriginalFieldName, Function(x) x.TableName)
-            For Each dto As DTOBasic In FieldCustomizations
+            ' A failed load leaves the list Nothing (and closes the form), so the lookup stays empty.
+            For Each dto As DTOBasic In If(FieldCustomizations, New List(Of DTOBasic))
                m_dictCustomFieldNameLookup.Add(dto, dto.CustomFieldName)
             Next dto
          End If
