@@ -93,11 +93,17 @@ Public Class FrmBulkImportProjectMain
     End Sub
 
     ''' <summary>
-    ''' The list is built once and reused. If LoadData fails it is disposed and cleared, so the next
+    ''' The list is built once per record and reused. If LoadData fails it is disposed and cleared, so the next
     ''' click tries again instead of showing an empty window.
     ''' </summary>
     Private Sub ShowRelatedTandO()
+        If Me.m_ListRelatedOrders IsNot Nothing AndAlso Not Object.Equals(Me.m_ListRelatedOrdersGuid, Me.m_frmDetails.GuidFieldValue) Then
+            Me.m_ListRelatedOrders.Dispose()
+            Me.m_ListRelatedOrders = Nothing
+        End If
+
         If Me.m_ListRelatedOrders Is Nothing Then
+            Me.m_ListRelatedOrdersGuid = Me.m_frmDetails.GuidFieldValue
             Me.m_ListRelatedOrders = New frmListRelatedOrdersAndTroubles(Me.m_frmDetails.GuidFieldValue)
             Me.m_ListRelatedOrders.MdiParent = Me
 
@@ -160,6 +166,7 @@ Public Class FrmBulkImportProjectMain
 
 #Region "Menu Items"
     Private WithEvents m_ListRelatedOrders As frmListRelatedOrdersAndTroubles
+    Private m_ListRelatedOrdersGuid As Object
 
 #End Region
 
