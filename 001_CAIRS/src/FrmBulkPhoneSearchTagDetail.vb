@@ -75,7 +75,9 @@ Public Class FrmBulkPhoneSearchTagDetail
     End Sub
 
     Private Sub PerformBulkActionComplete(sender As Object, ms As Unique.Utilities.ModelState)
-
+        If ms IsNot Nothing AndAlso ms.Exception IsNot Nothing Then
+            DisplayMessage.ShowErrorForm(Me, ms.Exception, ExceptionMessageBoxSymbol.[Error], "")
+        End If
     End Sub
 
     ''' <summary>
