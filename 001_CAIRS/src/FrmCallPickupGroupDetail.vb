@@ -99,7 +99,7 @@ Public Class FrmCallPickupGroupDetail
             If GetSwitchType(switchGuid) <> Unique.DTO.Table.Switch.SwitchType.DTIT_01 Then
                 result = True
             Else
-                Dim frmScript As FrmSwitchScriptDialog = New FrmSwitchScriptDialog(Me.DataSetInModel, switchGuid, Guid.Empty, False)
+                Using frmScript As FrmSwitchScriptDialog = New FrmSwitchScriptDialog(Me.DataSetInModel, switchGuid, Guid.Empty, False)
                 frmScript.ScriptParameters1.AddScriptToCollection(CallPickUpGroup.TblName,
                                                                        Unique.CAIRS.Common.Schema.SwitchScriptTableAssoc.DataRowState.Delete,
                                                                        switchGuid, 0, 0, Nothing, CallPickUpGroup.TblName, CallPickUpGroup.Fields.SwitchMODIFY.ToString(), True, Nothing, 0)
@@ -129,6 +129,7 @@ Public Class FrmCallPickupGroupDetail
                         'Operation Cancelled
                     End If
                 End If
+                End Using
             End If
         End If
 
