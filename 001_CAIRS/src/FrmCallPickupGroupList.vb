@@ -101,6 +101,7 @@ Partial Public Class FrmCallPickupGroupList
     ''' Any column name other than the member view falls back to the standard list layout.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
+        m_lastView = columnName
         If columnName = mc_ViewMemberDetail Then
             InitForm("CallPickUpGroup.LIST.MemberDetail")
         Else
