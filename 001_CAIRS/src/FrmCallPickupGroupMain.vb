@@ -94,7 +94,7 @@ Partial Public Class FrmCallPickupGroupMain
 
         m_switchGUID = GuidHelper.ObjectToGuid(m_frmDetails(m_SchCpu.Fn(Schema.CallPickUpGroup.Fields.Guid, False), True, False))
 
-        Dim tmp As New FrmSwitchScriptDialog(DataSetInModel, m_switchGUID, Guid.Empty, False)
+        Using tmp As New FrmSwitchScriptDialog(DataSetInModel, m_switchGUID, Guid.Empty, False)
         ' The group is registered as an Added row, so the dialog looks for an install script and
         ' identifies the group by its GroupName field.
         tmp.ScriptParameters1.AddScriptToCollection(Schema.CallPickUpGroup.TblName, Schema.SwitchScriptTableAssoc.DataRowState.Added, m_switchGUID,
@@ -129,6 +129,7 @@ Partial Public Class FrmCallPickupGroupMain
                 SaveAll(False)
             End If
         End If
+        End Using
     End Sub
 #End Region
 
