@@ -139,7 +139,7 @@ Public Class FrmCallTypeMenu
    Protected Overrides Sub RowsSelectedEvent_NoRowsSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.AfterSelectChangeEventArgs)
       If Not HideAdvancedOptions Then
          If Not Me.m_Settings.ActionItems.Delete Is Nothing Then
-            SetAction("Delete Call Types", True, DELETE_CALLTYPE_IMAGE_INDEX, Nothing)
+            SetAction("Delete Call Types", False, DELETE_CALLTYPE_IMAGE_INDEX, Nothing)
          End If 'm_Settings.ActionItems.Delete Is Nothing
       End If 'Not HideAdvancedOptions
    End Sub
