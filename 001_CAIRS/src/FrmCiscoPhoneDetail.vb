@@ -389,6 +389,7 @@ Partial Public Class FrmCiscoPhoneDetail
             If answer = DialogResult.Cancel Then
                 Exit Sub
             ElseIf answer = DialogResult.Yes Then
+                Me.SaveDetails()
             End If
         End If
         Me.BeginLoadAPIExistingSet(shouldLoadFromCache)
@@ -884,6 +885,7 @@ Partial Public Class FrmCiscoPhoneDetail
     ''' </summary>
     Private m_dictPendingLoad As New Dictionary(Of Guid, Unique.SwitchAPI.Foundation.SwitchSummaryItem)
     Private m_selectedItem As Unique.SwitchAPI.Foundation.SwitchSummaryItem
+    Private m_boundDirectoryNumbers As New HashSet(Of Object)
 
     ''' <summary>
     ''' A detail that has not loaded yet is fetched from the switch. A loaded directory-number
@@ -898,7 +900,7 @@ Partial Public Class FrmCiscoPhoneDetail
             Me.CiscoSwitchInformationControl1.Initialize(e.SummaryItem)
             Dim boundGuid As Guid = Guid.Empty
             Dim master = TryCast(m_selectedItem.Detail, Unique.SwitchAPI.Cisco.DataTransfer.MasterDirectoryNumber)
-            If Not master Is Nothing Then
+            If Not master Is Nothing AndAlso m_boundDirectoryNumbers.Add(master) Then
                 AddHandler master.DirectoryNumber.SelectionEvent, AddressOf DirectoryNumberSelectionEventHandler
                 m_frmCleanupMethods.Add(
                     Sub()
@@ -978,7 +980,7 @@ Partial Public Class FrmCiscoPhoneDetail
             Me.CiscoSwitchInformationControl1.LoadException = Nothing
 
             Dim ssDetail = DirectCast(p_modelState.HashTable("SwitchSummaryItemDetail"), Unique.SwitchAPI.Foundation.SwitchSummaryItem)
-            If Not m_tdmToCiscoDetails Is Nothing Then
+            If m_tdmToCiscoAssociatedData IsNot Nothing Then
                 Dim tmpList As New List(Of Unique.SwitchAPI.Foundation.SwitchSummaryItem)
                 tmpList.Add(ssDetail)
                 Dim ssVal = LoadCiscoTableWithTdmData(tmpList)
@@ -998,6 +1000,7 @@ Partial Public Class FrmCiscoPhoneDetail
     Private Sub TryBindSelectionEventHandler(ByVal detailData As Object)
         Dim master = TryCast(detailData, Unique.SwitchAPI.Cisco.DataTransfer.MasterDirectoryNumber)
         If master Is Nothing Then Exit Sub
+        If Not m_boundDirectoryNumbers.Add(master) Then Exit Sub
         AddHandler master.DirectoryNumber.SelectionEvent, AddressOf DirectoryNumberSelectionEventHandler
         m_frmCleanupMethods.Add(
                             Sub()
@@ -1032,6 +1035,7 @@ Partial Public Class FrmCiscoPhoneDetail
             p_modelState.HashTable("GUID") = dto.SwitchGUID
             WinController.TransferControlAsync(p_modelState, AddressOf LoadSwitchConnectionForViewDetailsCompleted)
         Catch ex As Exception
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
         End Try
     End Sub
 
@@ -1042,6 +1046,7 @@ Partial Public Class FrmCiscoPhoneDetail
             p_modelState.HashTable("GUID") = dto.SwitchGUID
             WinController.TransferControlAsync(p_modelState, AddressOf LoadSwitchConnectionForOpenHelpCompleted)
         Catch ex As Exception
+            DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
         End Try
     End Sub
 
