@@ -36,6 +36,10 @@ Partial Public Class FrmConfSetDetailsNew
                 AddHandler DirectCast(confSet, ISpeedDialGroup).SPD.GroupLoaded, AddressOf confSetSpd_GroupLoaded
                 AddHandler DirectCast(confSet, ISpeedDialGroup).SPD.MembersLoaded, AddressOf confSetSpd_MembersLoaded
             End If
+            If FacilitiesConnectivityControl1 IsNot Nothing Then
+                RemoveHandler FacilitiesConnectivityControl1.LoadFacilitiesCompleted, AddressOf LoadConnectivityCompleted
+                AddHandler FacilitiesConnectivityControl1.LoadFacilitiesCompleted, AddressOf LoadConnectivityCompleted
+            End If
         End If
     End Sub
 
@@ -182,7 +186,8 @@ Partial Public Class FrmConfSetDetailsNew
         If FacilitiesConnectivityControl1 IsNot Nothing Then
             If FacilitiesConnectivityControl1.amcDetails IsNot Nothing AndAlso
                 FacilitiesConnectivityControl1.amcDetails.TheGrid IsNot Nothing AndAlso
-                FacilitiesConnectivityControl1.amcDetails.TheGrid.Rows IsNot Nothing Then
+                FacilitiesConnectivityControl1.amcDetails.TheGrid.Rows IsNot Nothing AndAlso
+                FacilitiesConnectivityControl1.amcDetails.TheGrid.Rows.Count > 0 Then
                 If FacilitiesConnectivityControl1.amcDetails.TheGrid.Rows(0).Cells(Common.Schema.View.Connectivity.Fields.PortDirectoryNumber.ToString()).Value IsNot DBNull.Value AndAlso
                     FacilitiesConnectivityControl1.amcDetails.TheGrid.Rows(0).Cells(Common.Schema.View.Connectivity.Fields.DesignGuid.ToString()).Value IsNot DBNull.Value AndAlso
                     DirectCast(FacilitiesConnectivityControl1.amcDetails.TheGrid.Rows(0).Cells(Common.Schema.View.Connectivity.Fields.DesignGuid.ToString()).Value, Guid) <> Guid.Empty Then
