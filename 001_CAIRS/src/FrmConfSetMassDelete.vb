@@ -40,7 +40,7 @@ Public Class FrmConfSetMassDelete
         'Step 1 - Delete Conf Sets
         Dim srch As New Group(SearchOperator.And)
         ' The search uses the set name from the first grid row with an "=" match.
-        srch.AddItemToSearch(New Item(SetMain.Fields.SetName.ToString(), "=", AddModifyDisplayControl1.TheGrid.Rows(0).Cells(SetMain.Fields.SetName.ToString()).Value, DbType.Guid, "", SimpleSqlFunctionType.None))
+        srch.AddItemToSearch(New Item(SetMain.Fields.SetName.ToString(), "=", AddModifyDisplayControl1.TheGrid.Rows(0).Cells(SetMain.Fields.SetName.ToString()).Value, DbType.String, "", SimpleSqlFunctionType.None))
         Dim ms As New ModelState("SetManagement.DELETE")
         ms.HashTable.Add("SearchController_SearchGroup", srch)
         Try
