@@ -110,19 +110,22 @@ Public Class FrmConfigurationPackageMain
     End Sub
 
     ''' <summary>
-    ''' A new list is built and loaded on every click, so SaveAll only sees the instance from the
-    ''' latest click. If loading fails, the field is Nothing again.
+    ''' Built and loaded on the first click; later clicks reuse the same instance and its edits.
+    ''' If loading fails, the field is Nothing again.
     ''' </summary>
     Private Sub ShowOrganization()
-        m_frmOrganizationList = New FrmGenericOrgListAssoc(New Actions.ConfigurationPackage)
+        If (m_frmOrganizationList Is Nothing) Then
+            m_frmOrganizationList = New FrmGenericOrgListAssoc(New Actions.ConfigurationPackage)
 
-        If Not m_frmOrganizationList.LoadData(Me.GuidFieldValue) Then
-            m_frmOrganizationList.Dispose()
-            m_frmOrganizationList = Nothing
-        Else
+            If Not m_frmOrganizationList.LoadData(Me.GuidFieldValue) Then
+                m_frmOrganizationList.Dispose()
+                m_frmOrganizationList = Nothing
+                Return
+            End If
             m_frmOrganizationList.MdiParent = Me
-            ShowSubForm(m_frmOrganizationList)
         End If
+
+        ShowSubForm(m_frmOrganizationList)
     End Sub
 
     Private Sub ShowItems()
