@@ -45,6 +45,7 @@ Public Class FrmConfiguredItemAccountEquipmentDetail
             HideAccountsForCalls()
 
             If UseCustomerCodeByType(enteredItemType) Then
+                RemoveHandler grdCustomerCode.BeforeLoadCallAccounts, AddressOf BeforeLoadCallAccounts
                 AddHandler grdCustomerCode.BeforeLoadCallAccounts, AddressOf BeforeLoadCallAccounts
                 grdCustomerCode.LoadDataAsync()
             Else
