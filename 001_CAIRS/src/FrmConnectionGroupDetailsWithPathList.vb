@@ -405,9 +405,9 @@ Public Class FrmConnectionGroupDetailsWithPathList
     Private Function IsRunIdStandard(ByVal runId As String) As Boolean
         If String.IsNullOrEmpty(runId) Then Return True
         Dim indexDash As Integer = runId.IndexOf(" - ")
-        If indexDash < 0 Then Return False
+        If indexDash < 4 Then Return False
         If Not runId.StartsWith("Run ") Then Return False
-        If Not IsNumeric(runId.Substring(4)) Then Return False
+        If Not IsNumeric(runId.Substring(4, indexDash - 4)) Then Return False
 
         Return True
     End Function
