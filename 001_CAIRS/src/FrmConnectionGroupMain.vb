@@ -368,6 +368,12 @@ Public Class FrmConnectionGroupMain
                     m_frmFillPercentage.LoadData(m_frmDetails.GuidFieldValue)
                 End If
             End If
+
+            If m_frmAvailability IsNot Nothing Then
+                If frmToSkip IsNot m_frmAvailability Then
+                    m_frmAvailability.LoadData(m_frmDetails.GuidFieldValue)
+                End If
+            End If
         Finally
             m_inRefresh = False
         End Try
