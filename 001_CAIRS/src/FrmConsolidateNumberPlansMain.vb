@@ -80,16 +80,17 @@ Public Class FrmConsolidateNumberPlansMain
         ' This assumes ShowDetails has already created m_frmDetails as a
         ' FrmConsolidateNumberPlansDetails. ShowCustom guarantees that on first display.
         Dim l_frmDetails = (DirectCast(m_frmDetails, FrmConsolidateNumberPlansDetails))
-        ' A new compare form is built on every call, so the listings reflect the plans selected at
-        ' that moment.
-        m_frmList = New FrmConsolidateNumberPlansCompare(l_detailActionSet, Nothing)
-
         ' Guid.Empty means no plan has been picked yet in the details form; the listing comparison
         ' needs both a master and a dissolve plan.
         If l_frmDetails.MasterGUID = Guid.Empty OrElse l_frmDetails.DissolveGUID = Guid.Empty Then
             MsgBox("Both number plans to consolidate must be selected before viewing.")
             Exit Sub
         End If
+
+        ' A new compare form is built on every call, so the listings reflect the plans selected at
+        ' that moment. The previous one is disposed first.
+        If m_frmList IsNot Nothing Then m_frmList.Dispose()
+        m_frmList = New FrmConsolidateNumberPlansCompare(l_detailActionSet, Nothing)
 
         m_frmList.LoadDetails(l_frmDetails.MasterGUID, l_frmDetails.DissolveGUID)
         m_frmList.FormDisplayOption = Me.FormDisplayOption
