@@ -94,6 +94,7 @@ Public Class FrmContactInfoDetail
 
         amcTCO.LoadException = modelLoad.Exception
         If modelLoad.Exception Is Nothing Then
+            amcTCO.ShowCardView = Not Me.chkUseListView.Checked
             amcTCO.Initialize(modelLoad, 0, Nothing)
             amcTCO.MakeReadOnly(Activation.ActivateOnly)
         End If
