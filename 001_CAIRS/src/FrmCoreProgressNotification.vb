@@ -107,12 +107,13 @@ Public Class FrmCoreProgressNotification
 		End If
 
 		' Reuses the progress layout, then overrides the indicator and button state.
-		ShowProgress_SetProperties(String.Empty, False)
+		ShowProgress_SetProperties(Me.lblCurrentProcess.Text, False)
 		Me.loadIndicator.Color = Color.Red
 		Me.loadIndicator.Active = False
 		' Must come after InitializeAndShow, which clears m_exception.
 		m_exception = ex
 		Me.btnCancelOrViewError.Text = "&Error Details"
+		Me.btnCancelOrViewError.Enabled = True
 		Me.btnCancelOrViewError.Visible = True
 
 		'Decide whether to show a short message or a suggestion to view the full message (non technical user).
