@@ -29,7 +29,7 @@ Public Class FrmCurrencyExchangeRateMenu
         imageList.TransparentColor = Color.Transparent
         imageList.Images.Add("add", My.Resources.Images.Accounts_Add_16)
         imageList.Images.Add("delete", My.Resources.Images.Accounts_Delete_16)
-        imageList.Images.Add("delete", My.Resources.Images.Accounts_Check_16)
+        imageList.Images.Add("check", My.Resources.Images.Accounts_Check_16)
 
         settings.ImageList = imageList
 
