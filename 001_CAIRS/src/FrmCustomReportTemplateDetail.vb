@@ -27,6 +27,7 @@ Public Class FrmCustomReportTemplateDetail
     Protected Overrides Function LoadDetails_AfterLoad(ByVal detailRecordGuid As Guid) As Boolean
         ' The template must exist before the grid-size panel, the designer grid and the cell
         ' properties are bound, because all three read its data.
+        If m_helpTemplate IsNot Nothing Then m_helpTemplate.Dispose()
         m_helpTemplate = New Template(ModelState)
         amcGridSize.Initialize(m_helpTemplate.Data.GridSizeData.DsGridSize, 0, False)
         InitializeCustomReportTemplate()
