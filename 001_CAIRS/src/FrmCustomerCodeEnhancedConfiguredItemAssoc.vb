@@ -239,7 +239,7 @@ Public Class FrmCustomerCodeEnhancedConfiguredItemAssoc
                 Dim dto As Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc.DTOBasic = CType(rowError.HashTable("DTORecordDataException"), Unique.DTO.Table.CustomerCodeBilledAssignmentAssoc.DTOBasic)
                 If DisplayMessage.ShowMessage("Show the record related to this error in the Configured Item Search Pane?", MsgBoxStyle.YesNo, Nothing) _
                     = MsgBoxResult.Yes Then
-                    Me.LoadConfiguredItemsAsync()
+                    Me.LoadConfiguredItemsAsync(GuidHelper.ObjectToGuid(dto.BilledAssignmentGUID))
                 End If
                 Exit For
             End If
