@@ -34,8 +34,6 @@ Public Class FrmDateRangePicker
 
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
 
-        m_okClicked = True
-
         If Not UltraDateTimeEditor1.IsDateValid OrElse Not UltraDateTimeEditor2.IsDateValid Then
             DisplayMessage.Show("Please choose a valid date before proceeding.", "Invalid date", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -47,6 +45,8 @@ Public Class FrmDateRangePicker
 
         'Get end date time
         m_TypeSelection.EndDateTimeSelected = UltraDateTimeEditor2.DateTime
+
+        m_okClicked = True
 
         Close()
 
