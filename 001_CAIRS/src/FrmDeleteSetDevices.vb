@@ -11,6 +11,7 @@ Public Class FrmDeleteSetDevices
         SetUpGrid()
     End Sub
     Private Sub SetUpGrid()
+        If Me.uGrid.DataSource Is Nothing Then Return
         ' The key columns stay in the data source because DoDelete reads GUID and
         ' SetTypeBySwitchTypeGuid from each ticked row. They exist only after GetSets has bound
         ' the data.
@@ -74,6 +75,9 @@ Public Class FrmDeleteSetDevices
                 End Try
             End If
         End While
+        Me.uGrid.DataSource = Nothing
+        GetSets()
+        SetUpGrid()
 
     End Sub
 End Class
