@@ -123,7 +123,7 @@ Public Class FrmDigitsToAddMenu
     Protected Overrides Sub RowsSelectedEvent_NoRowsSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.AfterSelectChangeEventArgs)
         If Not Me.HideAdvancedOptions Then
             If m_Settings.ActionItems.Delete IsNot Nothing Then
-                SetAction("Delete Digits to Add", True, DELETE_RATE_GROUP_IMAGE_INDEX)
+                SetAction("Delete Digits to Add", False, DELETE_RATE_GROUP_IMAGE_INDEX)
             End If
         End If
     End Sub
