@@ -59,8 +59,9 @@ Public Class FrmDownloadAutoArchive
             Return
         End If
 
-        ' A trailing backslash is dropped so that ZipFolderPath does not get a doubled separator.
-        If path.EndsWith("\") Then
+        ' A trailing backslash is dropped so that ZipFolderPath does not get a doubled separator,
+        ' except on a drive root, where the bare drive letter would mean that drive's current directory.
+        If path.EndsWith("\") AndAlso path <> System.IO.Path.GetPathRoot(path) Then
             txtFolderPath.Text = path.Remove(path.LastIndexOf("\"))
         End If
 
@@ -94,7 +95,7 @@ Public Class FrmDownloadAutoArchive
 
     Private Sub bgwDownload_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwDownload.DoWork
         ' The range is inclusive, e.g. 1 to 3 March gives 3 days.
-        Dim daySpan As Integer = 1 + (Me.m_ToDate - Me.m_FromDate).Days
+        Dim daySpan As Integer = 1 + (Me.m_ToDate.Date - Me.m_FromDate.Date).Days
         Dim downloadCount As Integer = 0
 
         Dim locker As Object = New Object
@@ -141,7 +142,9 @@ Public Class FrmDownloadAutoArchive
                                          ' The percentage is days processed over total days, e.g.
                                          ' 5 of 20 gives 25. Days without an archive add to the
                                          ' count but report nothing.
-                                         bgwDownload.ReportProgress(CInt(100 * downloadCount / daySpan), progressText)
+                                         SyncLock locker
+                                             bgwDownload.ReportProgress(CInt(100 * downloadCount / daySpan), progressText)
+                                         End SyncLock
                                      Else
                                          Me.m_missingArchiveDates.Enqueue(date1)
                                      End If
@@ -181,7 +184,10 @@ Public Class FrmDownloadAutoArchive
         btnDownload.Enabled = True
         Me.btnCancel.Visible = False
         ' Keeps the "download cancelled." status that was set by the Cancel button.
-        If Not m_isCancelled Then
+        If e.Error IsNot Nothing Then
+            AddLog(e.Error.GetBaseException().Message)
+            SetStatus("download failed.")
+        ElseIf Not m_isCancelled Then
             SetStatus("download completed.")
         End If
     End Sub
