@@ -256,6 +256,8 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
         DisposeElementForReset()
 
         m_dictElement = New Dictionary(Of Guid, ModelState)
+        m_selectedSectionGUID = Guid.Empty
+        m_selectedSectionRow = Nothing
 
         ShowElementNoSelection()
     End Sub
@@ -266,11 +268,11 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
     End Sub
 
     Private Sub LoadElementAsync(sectionDropDownChanged As Boolean)
-        DisposeElementTree()
-
         ' Elements are not switched when there are element changes and m_treeElement(True) returns
         ' True. SaveElement refuses to save on the same test.
         If ElementCantSave() Then Return
+
+        DisposeElementTree()
 
         ' No active section row means no elements can be shown.
         If m_selectedSectionRow Is Nothing Then
@@ -439,9 +441,7 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
     End Sub
 
     Private Function HasChangesElement() As Boolean
-        If m_treeElement Is Nothing Then Return False
-
-        If m_treeElement.HasChanges Then Return True
+        If m_treeElement IsNot Nothing AndAlso m_treeElement.HasChanges Then Return True
 
         If m_dictElement Is Nothing Then Return False
 
@@ -464,14 +464,14 @@ Public Class FrmDynamicBillingCustomReportSetupDetail
     Private Function ElementCantSave() As Boolean
         If Not HasChangesElement() Then Return False
 
-        Return m_treeElement(True)
+        Return m_treeElement IsNot Nothing AndAlso m_treeElement(True)
     End Function
 
     Private Function SaveElement() As Boolean
         'dont save if there are no changes to save
         If Not HasChangesElement() Then Return True
 
-        If m_treeElement(True) Then Return False
+        If m_treeElement IsNot Nothing AndAlso m_treeElement(True) Then Return False
 
         Dim actionSetModel As Utilities.ModelState = New Utilities.ModelState("Maintenance.PerformMultipleActions")
 
