@@ -77,7 +77,7 @@ Public Class FrmEquipmentAndServiceItemsDetail
     Private Shared ReadOnly Property BillableCostTypeGUID(dsBillableCost As DataSet) As Guid
         Get
             Dim o As Object = dsBillableCost.Tables(0).Rows(0)(EquipmentServiceMain.Fields.EquipmentServiceTypeGUID.ToString())
-            Return If(o Is Nothing, Guid.Empty, DirectCast(o, Guid))
+            Return If(o Is Nothing OrElse o Is DBNull.Value, Guid.Empty, DirectCast(o, Guid))
         End Get
     End Property
 
