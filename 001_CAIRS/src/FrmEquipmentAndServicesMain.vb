@@ -67,7 +67,7 @@ Public Class FrmEquipmentAndServicesMain
 
     Private Shared ReadOnly Property RecordTypeName(p_menuItem As MenuItem) As String
         Get
-            Return If(IsServiceType(p_menuItem), "equipment", "service")
+            Return If(IsServiceType(p_menuItem), "service", "equipment")
         End Get
     End Property
 
