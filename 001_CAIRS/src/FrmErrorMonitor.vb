@@ -13,7 +13,12 @@ Public Class FrmErrorMonitor
 
         ' Add any initialization after the InitializeComponent() call.
         AddHandler DistributedEventClientSide.Receiver.Events.AdminNotificationEvent, AddressOf AdminEventHandler
+        AddHandler Me.Disposed, AddressOf FormDisposedHandler
 
+    End Sub
+
+    Private Sub FormDisposedHandler(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveHandler DistributedEventClientSide.Receiver.Events.AdminNotificationEvent, AddressOf AdminEventHandler
     End Sub
 
 #End Region
