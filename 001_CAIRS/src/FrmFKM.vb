@@ -100,7 +100,9 @@ Public Class FrmFKM
         If DoSaving() Then
             CallbackAddress.Invoke()
             If closeAfterSave Then Me.Close()
+            Return True
         End If
+        Return False
     End Function
 
     Protected Overrides Sub SaveThenNew()
