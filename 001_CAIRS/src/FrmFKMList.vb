@@ -36,7 +36,7 @@ Public Class FrmFKMList
         listSettings.ActionItems.Insert = New MenuListHelper.MenuActions.ActionItem("FeatureKeyMap.INSERT", 0, Nothing)
         listSettings.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem("FeatureKeyMap.INSERT.BEGIN", 0, Nothing)
         listSettings.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem("FeatureKeyMap.SELECT", 0, Nothing)
-        listSettings.ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("FeatureKeyMap.INSERT.BEGIN", 0, Nothing)
+        listSettings.ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("FeatureKeyMap.UPDATE", 0, Nothing)
         Return listSettings
     End Function
 
