@@ -48,7 +48,7 @@ Public Class FrmFeaturePkgList
         rtn.ActionItems.Insert = New MenuListHelper.MenuActions.ActionItem("FeaturePackages.INSERT", -1, Nothing)
         rtn.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem("FeaturePackages.INSERT.BEGIN", 0, Nothing)
         rtn.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem("FeaturePackages.SELECT", -1, Nothing)
-        rtn.ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("FeaturePackages.INSERT.BEGIN", -1, Nothing)
+        rtn.ActionItems.Update = New MenuListHelper.MenuActions.ActionItem("FeaturePackages.UPDATE", -1, Nothing)
 
         'Required for the simple list 
         rtn.ViewList.Add(Common.Schema.View.FeatPkgFeatures.Fields.SwitchType.ToString)
