@@ -83,10 +83,10 @@ Public Class FrmFieldCustomizationMain
         Dim fieldDisplayName As String = rowManager.Item(fieldCustomizationSchema.Fn(Common.Schema.FieldCustomization.Fields.Custom_Field_Name, False)).ToString
 
         ' GetFieldActualMaxLength returns 0 when the field has no MaxLength row, and such fields
-        ' are refused here. The 255 upper limit is applied only when the IsDropDown cell is
-        ' edited.
+        ' are refused here, as are fields longer than 255, matching the check applied when the
+        ' IsDropDown cell is edited.
         Dim maxLength As Integer = Me.GetFieldActualMaxLength(fieldName)
-        If maxLength = 0 Then
+        If maxLength <= 0 OrElse maxLength > 255 Then
             ' Only fields that are less than 255 in length should be permitted
             ShowList()
             DisplayMessage.ShowMessage("Only fields that are both text fields and that are less than 255 characters in length may have a custom dropdown.", MsgBoxStyle.Information, Nothing)
@@ -98,17 +98,25 @@ Public Class FrmFieldCustomizationMain
 
         ' Perform final checks then display custom dropdown form for the selected fields
         Dim existingDropdownForm As FrmFieldCustomizationDropdown = Nothing
-        ' An already opened form is reused. Forms are matched on the Field_Name parameter alone,
-        ' and the table name is not compared.
+        ' An already opened form is reused. Forms are matched on both the Table_Name and the
+        ' Field_Name parameters.
         For Each dropdownForm As FrmFieldCustomizationDropdown In m_lstFieldDropdownForms
+            Dim sameTable As Boolean = False
+            Dim sameField As Boolean = False
             For Each purp As Unique.Utilities.UniqueModelStateItem In dropdownForm.TreeController.PrimarySearchCustomParameters
+                If purp.KeyInModelState = "Table_Name" AndAlso tbl = purp.ValueInModelState.ToString Then
+                    sameTable = True
+                End If
                 If purp.KeyInModelState = "Field_Name" Then
                     If fieldName = purp.ValueInModelState.ToString Then
-                        existingDropdownForm = dropdownForm
-                        ' This Exit For leaves only the inner loop. The check below it ends the
-                        ' outer loop.
-                        Exit For
+                        sameField = True
                     End If
+                End If
+                If sameTable AndAlso sameField Then
+                    existingDropdownForm = dropdownForm
+                    ' This Exit For leaves only the inner loop. The check below it ends the
+                    ' outer loop.
+                    Exit For
                 End If
             Next
             If Not existingDropdownForm Is Nothing Then
