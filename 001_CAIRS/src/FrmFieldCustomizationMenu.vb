@@ -119,6 +119,8 @@ Partial Public Class FrmFieldCustomizationMenu
             fcDt.Rows.Add(tmpRow)
         Next
 
+        AddNoTableFields(fcDt, custDict, fieldName, customizedName)
+
         Return fcDt
 
     End Function
