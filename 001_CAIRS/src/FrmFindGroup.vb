@@ -72,7 +72,7 @@ Public Class FrmFindGroup
 
         ' An empty box shows a prompt and runs no search. Mask literals are read in and then
         ' removed by StripBadCharacters.
-        If text <> "" Then
+        If Me.StripBadCharacters(text) <> "" Then
 
             Dim state As New ModelState(Me.m_searchAction)
             state.HashTable.Add("GUID", Me.m_switchGUID)
