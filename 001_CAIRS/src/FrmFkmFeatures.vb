@@ -61,7 +61,12 @@ Public Class FrmFkmFeatures
 
 
     Private Sub FrmFkmFeatures_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Runs on Load, after a constructor has set the grid's DataSource.
+        ' Runs on Load; closes the form if the constructor could not set the grid's DataSource.
+        If uGrid.DataSource Is Nothing Then
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+            Me.Close()
+            Exit Sub
+        End If
         Displays.MakeDropDown(CType(uGrid.DataSource, DataSet), uGrid)
         Displays.HideColumns(uGrid, New String() {Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.FeatureKeyMapFeatureGUID.ToString, _
                                                   Unique.CAIRS.Common.Schema.View.FkmFeatures.Fields.Feature_Name.ToString, _
