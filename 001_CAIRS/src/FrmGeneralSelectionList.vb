@@ -286,6 +286,7 @@ Public Class FrmGeneralSelectionList
                 ' This path checks for duplicates in the association table but does not call
                 ' PromptCanAddItem, so no in-use warning is shown on double-click.
                 For Each dr As DataRow In Me.m_treeAssoc.PrimaryBand.PrimaryDataTable.Rows
+                    If dr.RowState = DataRowState.Deleted Then Continue For
                     If GuidHelper.ObjectToGuid(dr.Item(Me.m_Component.PmjProps.FnForItemAssocGuid)) = itemGuid Then
                         DisplayMessage.Show("The selected item has already been associated.")
                         Exit Sub
