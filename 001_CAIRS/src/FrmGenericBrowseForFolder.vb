@@ -39,8 +39,9 @@ Public Class FrmGenericBrowseForFolder
             Return fDir
         End Get
         Set(ByVal value As String)
-            ' This value is not passed to the dialog, and the next ShowIt overwrites it.
+            ' This value is passed to the dialog as its initial folder, and the next ShowIt overwrites it.
             fDir = value
+            fBrowser.SelectedPath = value
         End Set
     End Property
 
