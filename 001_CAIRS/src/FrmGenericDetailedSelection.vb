@@ -169,12 +169,12 @@ Public Class FrmGenericDetailedSelection
 
     Private Sub uGrid_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles uGrid.InitializeLayout
 
-        ' Indices run 0 to Count-2, so every column but the last by position is made NoEdit; with
-        ' 5 columns, 0 to 3 are locked.
-        Dim iColCount As Integer = uGrid.Rows.Band.Columns.Count - 2
+        ' Every column but Select is made NoEdit, matched by key, since Select is inserted before
+        ' the binding on one path and after it on the other.
+        Dim iColCount As Integer = uGrid.Rows.Band.Columns.Count - 1
         Dim i As Integer
         For i = 0 To iColCount
-            e.Layout.Bands(0).Columns(i).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
+            If e.Layout.Bands(0).Columns(i).Key <> "Select" Then e.Layout.Bands(0).Columns(i).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
         Next
 
     End Sub
