@@ -265,7 +265,7 @@ Partial Public Class FrmGenericEditDetails
     End Property
 
     Private Sub LoadDetailsAsync(ByVal detailRecordValue As Object, ByVal detailRecordStateKey As String)
-        ' Nothing shown here sets this back to False. NewRecord reads it to return before the
+        ' LoadDetailsAsyncCompleted sets this back to False. NewRecord reads it to return before the
         ' record is read.
         m_isLoadingAsync = True
 
@@ -325,7 +325,11 @@ Partial Public Class FrmGenericEditDetails
 
             Try
                 'verify success
-                RotatingCircleManager.TurnOffWaitingCircles(amcDetails.Controls)
+                If ShowAllLoadIndicators Then
+                    RotatingCircleManager.TurnOffWaitingCircles(Me.Controls)
+                Else
+                    RotatingCircleManager.TurnOffWaitingCircles(amcDetails.Controls)
+                End If
                 ' The model returned by the transfer replaces the one built in LoadDetailsAsync.
                 ' Later saves, deletes and unlocks use this instance.
                 m_modelState = modelLoaded
@@ -372,6 +376,7 @@ Partial Public Class FrmGenericEditDetails
                 evArgs.ModelState = m_modelState
                 OnAfterDataLoadedAsync(evArgs)
             Finally
+                m_isLoadingAsync = False
                 'Show the message if needed
                 FinalizeAfterLoad(sender, modelLoaded)
 
@@ -567,7 +572,7 @@ Partial Public Class FrmGenericEditDetails
 
                 'replace form title
                 If Me.MdiParent.Text <> newCaption Then
-                    Me.MdiParent.Text = mdiForm.ToolHelper.FormCaption
+                    Me.MdiParent.Text = newCaption
                 End If
             End If
         End If
@@ -900,7 +905,7 @@ Partial Public Class FrmGenericEditDetails
 
     Protected Overridable Function SaveDetails_NeedToSave() As Boolean
         ' A set WorkOrderGUID forces a save even when no field was edited.
-        Return Me.HasChanges OrElse Me.amcDetails.WorkOrderGUID <> Guid.Empty
+        Return Me.HasChanges OrElse (Me.amcDetails IsNot Nothing AndAlso Me.amcDetails.WorkOrderGUID <> Guid.Empty)
     End Function
 
     Protected Overridable Function SaveDetails_NeedToSaveAMCData() As Boolean
@@ -1089,10 +1094,10 @@ Partial Public Class FrmGenericEditDetails
     End Sub
 
     Private Sub ultraGrid_DoubleClickHeader(ByVal sender As Object, ByVal e As DoubleClickHeaderEventArgs) Handles ultraGrid.DoubleClickHeader
-        ' Uses the active cell's column, which need not be the header that was clicked. Nothing is
-        ' raised when no cell is active.
-        If ultraGrid.ActiveCell Is Nothing Then Exit Sub
-        Dim eb As New DoubleClickColumnEventArgs(ultraGrid.ActiveCell.Column, True)
+        ' Uses the column of the header that was clicked. Nothing is raised for a header without a
+        ' column.
+        If e.Header Is Nothing OrElse e.Header.Column Is Nothing Then Exit Sub
+        Dim eb As New DoubleClickColumnEventArgs(e.Header.Column, True)
         RaiseEvent DoubleClickColumnHeader(sender, eb)
     End Sub
 
