@@ -113,7 +113,7 @@ Public Class FrmGenericEditManagerDetail
                     ' Reload after a successful save so both grids show the stored state and the
                     ' assigned dataset no longer reports changes.
                     LoadDetails_AfterLoad(MyBase.GuidFieldValue)
-                    Return True
+                    Return MyBase.SaveDetails_AfterSave
                 Else
                     Return False
                 End If
@@ -202,7 +202,7 @@ Public Class FrmGenericEditManagerDetail
             ' holds the last non-deleted row's GUID, which never equals the candidate.
             If searchSubscriberGuid = available_SubscriberGuid Then
                 'Found.  Cannot add an already existing subscriber
-                DisplayMessage.ShowMessage("This " & NameOfData & " has already been added.", MsgBoxStyle.OkCancel, Nothing)
+                DisplayMessage.ShowMessage("This " & NameOfData & " has already been added.", MsgBoxStyle.Information, Nothing)
                 Return False
             Else
                 'Not found Add to list.
