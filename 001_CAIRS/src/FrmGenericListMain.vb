@@ -126,7 +126,7 @@ Public Class FrmGenericListMain
 
         ' Cancel, or Yes followed by a failed save, keeps the form open. SaveAll is called without
         ' closeAfterSave, so it does not call Close again from inside this handler.
-        If HasChanges = True Then
+        If m_frmList IsNot Nothing AndAlso HasChanges = True Then
 
             Dim response As DialogResult = DisplayMessage.Show("Save changes before closing?", "Save changes notification", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
