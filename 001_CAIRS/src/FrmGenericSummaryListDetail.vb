@@ -164,7 +164,7 @@ Public Class FrmGenericSummaryListDetail
     Public Overrides Function LoadList() As Boolean
         ' Clears the remembered search so the following load is unfiltered.
         m_searchGuid = Guid.Empty
-        LoadData(m_searchGuid)
+        Return LoadData(m_searchGuid)
     End Function
 
     Public Overrides Function LoadData(searchGuid As Guid) As Boolean
