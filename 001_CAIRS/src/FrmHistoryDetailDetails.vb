@@ -52,6 +52,7 @@ Public Class FrmHistoryDetailDetails
 			End If
 		End If
 		Me.GridSearchControl1.BannerImage = My.Resources.Images.History_16
+		TableNameComboBox.Items.Clear()
 		If HistorySet Is Nothing Then
 			Me.GridControl1.UltraGrid.DataSource = Nothing
 			Me.GridControl1.Enabled = False
@@ -79,10 +80,12 @@ Public Class FrmHistoryDetailDetails
 
 	Private Sub TableNameComboBox_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TableNameComboBox.SelectionChanged
 		Dim myModelState As Unique.Utilities.ModelState = CType(m_modelState.HashTable("Modelstate"), Unique.Utilities.ModelState)
+		If myModelState Is Nothing Then Exit Sub
 		Dim HistorySet As DataSet = CType(myModelState.HashTable("DataSet"), System.Data.DataSet)
 		If HistorySet Is Nothing Then Exit Sub
-		' The editable drop-down can hold text that matches no table. IndexOf then returns -1 and
+		' The editable drop-down can hold text that matches no table. No item is then selected and
 		' the grid stays as it was.
+		If Me.TableNameComboBox.SelectedItem Is Nothing Then Exit Sub
 		Dim tableIndex As Integer = HistorySet.Tables.IndexOf(Me.TableNameComboBox.SelectedItem.DisplayText)
 		If tableIndex > -1 Then
 			Me.GridControl1.InitControl(HistorySet, False, tableIndex, True)
