@@ -186,7 +186,7 @@ Public Class FrmImportBillingFundedProgramDetail
                 End If
             Next
 
-            If numberOfMappingsForColumn <= 1 AndAlso e.ContextMenu.MenuItems(1).Text = "&Delete" Then
+            If numberOfMappingsForColumn <= 1 AndAlso m_treeColumns.ActiveRowManager.RelatedDataRow.RowState <> DataRowState.Added AndAlso e.ContextMenu.MenuItems(1).Text = "&Delete" Then
                 e.ContextMenu.MenuItems(1).Enabled = False
             End If
         Else
@@ -553,6 +553,7 @@ Public Class FrmImportBillingFundedProgramDetail
         ' m_maskNeedsRefresh, and the DataSet built here for that request is not used.
         If bgMaskPreview Is Nothing Then
             bgMaskPreview = New ComponentModel.BackgroundWorker
+            m_maskNeedsRefresh = False
             bgMaskPreview.RunWorkerAsync(dsMask)
         End If
     End Sub
@@ -600,12 +601,11 @@ Public Class FrmImportBillingFundedProgramDetail
     End Property
 
     ''' <summary>
-    ''' Clearing the flag as the worker starts marks this snapshot as taken. Any
+    ''' The flag is cleared on the UI thread just before the worker starts, marking this snapshot as taken. Any
     ''' ApplyPreviewColumnMask call made while the worker runs sets it back to True, and the
     ''' completion handler then masks again with the newer data.
     ''' </summary>
     Private Sub ApplyPreviewColumnMask_DoWork(dsMask As DataSet)
-        m_maskNeedsRefresh = False
         ApplyMaskToPreview(dsMask, SchColumnMap)
     End Sub
 
@@ -744,7 +744,7 @@ Public Class FrmImportBillingFundedProgramDetail
 #End Region 'Called during Add
 
     ''' <summary>
-    ''' This flag is set on the UI thread and cleared on the mask worker thread.
+    ''' This flag is set and cleared on the UI thread.
     ''' </summary>
     Private m_maskNeedsRefresh As Boolean
     Private Const TableNameMaskedPreview As String = "Masked_Preview"
