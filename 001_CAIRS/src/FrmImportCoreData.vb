@@ -85,7 +85,7 @@ Inherits CAIRSMenuForm
 
             End If
         Next row
-        selectString = Regex.Replace(selectString, " OR $", "")
+        selectString = If(selectString = String.Empty, "1=0", Regex.Replace(selectString, " OR $", ""))
         'Put the Set Type back into the dataset
         Dim setTypeRows As DataRow() _
             = m_deviceDs.Tables("SetType").Select(selectString)
@@ -138,7 +138,7 @@ Inherits CAIRSMenuForm
 
         Next row
 
-        selectString = Regex.Replace(selectString, " OR $", "")
+        selectString = If(selectString = String.Empty, "1=0", Regex.Replace(selectString, " OR $", ""))
 
         Dim setTypeVirtualButtonRows As DataRow() _
             = m_deviceDs.Tables("SetTypeVirtualButton").Select(selectString)
@@ -159,7 +159,7 @@ Inherits CAIRSMenuForm
 
         Next row
 
-        selectString = Regex.Replace(selectString, " OR $", "")
+        selectString = If(selectString = String.Empty, "1=0", Regex.Replace(selectString, " OR $", ""))
 
         Dim setTypeVirtualButtonFeatureRows As DataRow() _
             = m_deviceDs.Tables("SetTypeVirtualButtonFeature").Select(selectString)
@@ -621,7 +621,7 @@ Inherits CAIRSMenuForm
         Return ds
     End Function
     Private Function GetDataSetFromXML_SerializedStreamFormat(ByVal p_fileName As String) As DataSet
-        Dim fs As New FileStream(p_fileName, FileMode.Open)
+        Dim fs As New FileStream(p_fileName, FileMode.Open, FileAccess.Read)
         Dim by(CInt(fs.Length)) As Byte
         fs.Read(by, 0, by.Length)
         fs.Close()
