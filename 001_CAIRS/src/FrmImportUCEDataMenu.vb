@@ -265,22 +265,27 @@ Public Class FrmImportUCEDataMenu
         End Try
 
 
-        For i As Integer = 0 To tablesToFind.Length - 1 Step 1
-            ' Table names are joined straight into the SQL, so they must come only from the fixed
-            ' names in the fields above.
-            myCommand = New OleDbCommand("select * from " + tablesToFind(i), myConnection)
-            dt.Load(myCommand.ExecuteReader)
-            ' The table name is set after Load so each copy keeps its source table name, and the
-            ' import can look tables up by that name.
-            dt.TableName = tablesToFind(i)
-            ' Copy is added because a DataTable can belong to only one DataSet. Reset then clears
-            ' the rows and the schema, so the next source table's columns do not merge into this
-            ' one.
-            ds.Tables.Add(dt.Copy)
-            dt.Reset()
-        Next
+        Try
+            For i As Integer = 0 To tablesToFind.Length - 1 Step 1
+                ' Table names are joined straight into the SQL, so they must come only from the fixed
+                ' names in the fields above.
+                myCommand = New OleDbCommand("select * from " + tablesToFind(i), myConnection)
+                Using myCommand
+                    dt.Load(myCommand.ExecuteReader)
+                End Using
+                ' The table name is set after Load so each copy keeps its source table name, and the
+                ' import can look tables up by that name.
+                dt.TableName = tablesToFind(i)
+                ' Copy is added because a DataTable can belong to only one DataSet. Reset then clears
+                ' the rows and the schema, so the next source table's columns do not merge into this
+                ' one.
+                ds.Tables.Add(dt.Copy)
+                dt.Reset()
+            Next
 
-        myConnection.Close()
+        Finally
+            myConnection.Close()
+        End Try
         Return ds
     End Function
 End Class
