@@ -47,8 +47,8 @@ Public Class FrmImportedRejectedCallChargesMenu
 
     Protected Overrides Sub EditSelectedRecord_CreateAndShowEditForm(row As Infragistics.Win.UltraWinGrid.UltraGridRow)
         ' The column read depends on the customer code setting and the current view. A DBNull cell
-        ' makes CStr throw.
-        Dim telNumber As String = CStr(row.Cells(ResolveExtensionFieldName).Value).ToString
+        ' gives an empty number.
+        Dim telNumber As String = Convert.ToString(row.Cells(ResolveExtensionFieldName).Value)
         If UsingCustomerCodes Then
             'using the new edit forms for enhanced customer codes.
             Dim state As New Unique.Utilities.ModelState("CellPhone.SELECT.ByNumber")
