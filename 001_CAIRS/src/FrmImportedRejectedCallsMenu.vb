@@ -145,10 +145,10 @@ Public Class FrmImportedRejectedCallsMenu
         Dim frm As New FrmCellPhoneMain(AddressOf CallBack, 0L, Nothing)
 
         ' A missing DTO or an empty GUID both mean no phone record matched, so the add-new form
-        ' opens instead. It is prefilled with the DTO's number only when a DTO came back.
+        ' opens instead. It is prefilled with the DTO's number, or the searched number when no DTO came back.
         If tempDTO Is Nothing OrElse tempDTO.GUID = Guid.Empty Then
             'Show add new dialog
-            Dim tempNumber As String = If(tempDTO Is Nothing, Nothing, tempDTO.TelephoneNumber)
+            Dim tempNumber As String = If(tempDTO Is Nothing, CStr(e.HashTable(Schema.CellPhoneMain.Fields.TelephoneNumber.ToString)), tempDTO.TelephoneNumber)
             frm.ShowAddNewForm(tempNumber)
         Else
             'Initialize the form for edit
