@@ -311,7 +311,10 @@ Public Class FrmListCustomization
         ' Only bother to load the display once
         If Me.m_systemDisplay Is Nothing Then
             Me.m_systemDisplay = Me.LoadDisplayByProfileGUID(Guid.Empty)
-            If Me.m_systemDisplay Is Nothing Then Exit Sub
+            If Me.m_systemDisplay Is Nothing Then
+                Me.m_displayManager = Nothing
+                Throw New Exception("Failed to load system display.")
+            End If
             Dim tableName As String = Me.m_systemDisplay.PrimaryTable.TableName
             Dim desc As Unique.Utilities.IClsDataDefinition
             desc = Unique.CAIRS.Common.Schema.Utility.TableCreationManagement.GetDataDefinitionObjectByName(tableName)
