@@ -124,6 +124,7 @@ Public Class FrmLogin
         Else
 
         End If
+        clientProperties.Dispose()
     End Sub
 
 
