@@ -123,7 +123,7 @@ Public Class FrmMatchSourceDetail
 
         ' The report must include the raw record GUID column under this alias; other reports
         ' cannot be used to load raw data.
-        Dim col = row.Band.Columns(idService)
+        Dim col = If(row.Band.Columns.Exists(idService), row.Band.Columns(idService), Nothing)
         If col Is Nothing Then
             DisplayMessage.ShowMessage("This report does not contain any raw data to load.", MsgBoxStyle.OkOnly, Nothing)
             Return
