@@ -357,6 +357,10 @@ Public Class FrmMetadataActionsMenu
             Dim state As New ModelState("SystemMetadataMain.SELECT.GenerateSchema")
             WinController.TransferControl(state)
             Dim metaJson As Meta.Util.MetaJSONStorage = state.HashTable("JsonData")
+            If metaJson Is Nothing Then
+                DisplayMessage.Show("Schema generation did not return any data.")
+                Return
+            End If
             'Add the returned data to the local cache.
             CacheReturnedData(metaJson)
             'Send these files to the server where they will be reviewed and saved to the database.
@@ -800,12 +804,14 @@ Public Class FrmMetadataActionsMenu
                     For Each customView In loadedViews
                         ' Resetting here means each custom group's schema is checked only against
                         ' itself, so it can repeat a schema added above.
+                        Dim supportsGlobalReport As Boolean = data.SupportsGlobalReport
                         data.ResetPerMenuData()
+                        data.SupportsGlobalReport = supportsGlobalReport
 
                         Dim schemaName As String = customView.Group.ListActionKey
+                        If String.IsNullOrEmpty(schemaName) Then Continue For
                         ' List action keys without a dot are skipped.
                         If Not schemaName.Contains(".") Then Continue For
-                        If String.IsNullOrEmpty(schemaName) Then Continue For
                         ' Only groups whose caption starts with "Manage" (case-insensitive) are
                         ' kept. A missing caption gives -1 and is skipped.
                         If If(customView?.Group?.CustomCaption?.IndexOf("Manage", StringComparison.OrdinalIgnoreCase), -1) <> 0 Then Continue For
