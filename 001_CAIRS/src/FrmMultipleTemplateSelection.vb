@@ -29,17 +29,11 @@ Public Class FrmMultipleTemplateSelection
                 lst = lstTemplates
 
             Else
-                ' A remembered choice applies only when several templates match, and then returns
-                ' just one template, the first matching by name.
-                Dim template = GetAutoSelection(lstTemplates)
-                If template IsNot Nothing Then
-                    lst = New List(Of DTO.Table.VendorMediaImportTemplate.DTOBasic)
-                    lst.Add(template)
-                Else
-                    Using frm As New FrmMultipleTemplateSelection
-                        lst = frm.DoAllSelections(lstTemplates, file)
-                    End Using
-                End If
+                ' A remembered choice applies per sheet, only where several templates match that
+                ' sheet: the first matching by name is taken and that sheet is not prompted.
+                Using frm As New FrmMultipleTemplateSelection
+                    lst = frm.DoAllSelections(lstTemplates, file)
+                End Using
             End If
 
         Catch ex As Exception
@@ -70,7 +64,7 @@ Public Class FrmMultipleTemplateSelection
             If kvp.Value.Count = 1 Then
                 lst.Add(kvp.Value.First)
             Else
-                Dim template = DoSelection(kvp.Value, file, kvp.Key)
+                Dim template = If(GetAutoSelection(kvp.Value), DoSelection(kvp.Value, file, kvp.Key))
                 ' Cancelling a sheet drops only that sheet; the list may come back empty.
                 If template Is Nothing Then
                     Continue For
