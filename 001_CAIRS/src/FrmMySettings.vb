@@ -40,7 +40,7 @@ Public Class FrmMySettings
         tmp.ActionItems.Insert = New MenuListHelper.MenuActions.ActionItem("UserSettings.INSERT", -1, Nothing)
         tmp.ActionItems.InsertBegin = New MenuListHelper.MenuActions.ActionItem("UserSettings.INSERT.BEGIN", -1, Nothing)
 
-        tmp.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem("UserSettings.SELECT", -1, Nothing)
+        tmp.ActionItems.SelectRecord = New MenuListHelper.MenuActions.ActionItem("UserSettings.SELECT", 0, Nothing)
 
         Return tmp
     End Function
