@@ -168,8 +168,8 @@ Public Class FrmNumberPlanMain
   Private Sub ModifyNumberRange_RefreshLists()
     ' Only lists already opened are reloaded; a list not yet opened loads current data when it is
     ' first shown.
-    If Me.m_frmAllNumbersInPlan IsNot Nothing Then
-      Me.m_frmAllNumbersInPlan.TreeController.ReloadData()
+    If Me.FrmNumberPlanNumbersDetails IsNot Nothing Then
+      Me.FrmNumberPlanNumbersDetails.LoadListAsync(Me.m_frmDetails.GuidFieldValue)
     End If
     If Me.m_frmAssigned IsNot Nothing Then
       Me.m_frmAssigned.TreeController.ReloadData()
