@@ -45,7 +45,7 @@ Public Class FrmOfficeHuntGroup
     Private Sub Do_AddMembers()
         If m_frmDetails.amcDetails.HasChanges Then
             If DisplayMessage.Show("Changes must be saved before you can continue. Would you like to save changes now?","Unsaved Changed",MessageBoxButtons.YesNo,MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                SaveAll(False)
+                If Not SaveAll(False) Then Exit Sub
             Else
                 Exit Sub
             End If
@@ -64,7 +64,7 @@ Public Class FrmOfficeHuntGroup
     Private Sub Do_DeleteMembers()
         If m_frmDetails.amcDetails.HasChanges Then
             If DisplayMessage.Show("Changes must be saved before you can continue. Would you like to save changes now?","Unsaved Changed",MessageBoxButtons.YesNo,MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                SaveAll(False)
+                If Not SaveAll(False) Then Exit Sub
             Else
                 Exit Sub
             End If
