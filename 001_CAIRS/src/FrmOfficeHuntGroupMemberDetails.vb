@@ -172,6 +172,7 @@ Public Class FrmOfficeHuntGroupMemberDetails
                 If DisplayMessage.Show("Would you like to send this change to the switch?", "Switch Request", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
 
+                    m_scriptStatus = FrmSwitchScriptDialog.ScriptStatus.None
                     Dim f As New FrmSwitchScriptDialog(DataSetInModel, m_switchGuid, Guid.Empty, False)
 
 
@@ -234,6 +235,7 @@ Public Class FrmOfficeHuntGroupMemberDetails
                         Case FrmSwitchScriptDialog.ScriptStatus.Complete
                             MyBase.OKClick(sender, e)
                     End Select
+                    Unique.Utilities.ObjectHelper.DisposeExistingObject(f)
                 Else
                     MyBase.OKClick(sender, e)
                 End If
