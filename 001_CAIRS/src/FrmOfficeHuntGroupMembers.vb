@@ -26,6 +26,7 @@ Partial Public Class FrmOfficeHuntGroupMembers
     ''' switch script dialog.
     ''' </summary>
     Private m_switchGuid, m_siteGuid As Guid
+    Private m_delMenu As ContextMenuStrip
 #End Region
 
     ''' <summary>
@@ -68,6 +69,7 @@ Partial Public Class FrmOfficeHuntGroupMembers
         If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             LoadList(SearchGuid)
         End If
+        dlg.Dispose()
         Return True
 
     End Function
@@ -156,10 +158,10 @@ Partial Public Class FrmOfficeHuntGroupMembers
                         ' they already have.
                         If String.IsNullOrEmpty(relatedTableName) OrElse String.IsNullOrEmpty(relatedFieldName) Then Continue For
 
-                        ' The value is read at the first selected grid row's index, and drop-down
+                        ' The value is read at the deleted record's row index, and drop-down
                         ' keys come back as their display text. Convert.ToString turns DBNull into
                         ' an empty string, so a null field also takes the fallback below.
-                        Dim result_value As String = Convert.ToString(indx.GetValue(relatedTableName, relatedFieldName, MyBase.SelectedRowsInGrid(0).Index, DataRowVersion.Current))
+                        Dim result_value As String = Convert.ToString(indx.GetValue(relatedTableName, relatedFieldName, rowIndex, DataRowVersion.Current))
                         If String.IsNullOrEmpty(result_value) Then
                             Dim s_param As Object = param.Item(.Fn(Schema.SwitchScriptParameter.Fields.SearchItemGuid))
                             ' With neither a value nor a SearchItemGuid, the parameter is left as
@@ -173,6 +175,7 @@ Partial Public Class FrmOfficeHuntGroupMembers
                     Next
                 End With
                 Dim frmResult As DialogResult = frmSwitchSreen.ShowDialog()
+                frmSwitchSreen.Dispose()
                 ' Any result but Cancel deletes the record. Cancel falls through to Return False
                 ' and the record stays.
                 If Not frmResult = Windows.Forms.DialogResult.Cancel Then
@@ -196,7 +199,7 @@ Partial Public Class FrmOfficeHuntGroupMembers
     End Function
 
     ''' <summary>
-    ''' Runs after every load and replaces the context menu each time.
+    ''' Runs after every load and sets the context menu each time.
     ''' </summary>
     Protected Overrides Function LoadList_AfterDataLoaded(ByVal searchGuid As System.Guid) As Boolean
         ' Deletion must be allowed for the grid to raise its delete events at all.
@@ -204,10 +207,12 @@ Partial Public Class FrmOfficeHuntGroupMembers
         GridControl1.UltraGrid.DisplayLayout.Override.AllowDelete = DefaultableBoolean.True
 
 
-        Dim delMenu As New ContextMenuStrip
-        delMenu.Items.Add("Delete", CType(Nothing, Image), AddressOf cxtMenuDeleteClicked)
+        If m_delMenu Is Nothing Then
+            m_delMenu = New ContextMenuStrip
+            m_delMenu.Items.Add("Delete", CType(Nothing, Image), AddressOf cxtMenuDeleteClicked)
+        End If
 
-        GridControl1.ContextMenuStrip = delMenu
+        GridControl1.ContextMenuStrip = m_delMenu
 
         Return True
     End Function
