@@ -72,7 +72,7 @@ Public Class FrmOrderMenuList_Generic
     cagADAct = New UniqueActionSet(New Unique.CAIRS.Common.Actions.WorkOrderCategory, "Manage Work Order Categories")
     cagADAct.CustomCaption = "Manage Work Order Categories"
     cagADAct.ImageForBanner = My.Resources.Images.Order_32
-    s.ActionItems.CustomActionGroups.Add(New MenuListHelper.MenuActions.ActionGroup(cagADAct, 1))
+    s.ActionItems.CustomActionGroups.Add(New MenuListHelper.MenuActions.ActionGroup(cagADAct, 4))
 
     Dim formType As FormDisplayOptions
     formType = GetDisplayOption(e.DisplayOptionForForm)
