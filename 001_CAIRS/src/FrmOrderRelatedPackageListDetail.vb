@@ -62,6 +62,7 @@ Public Class FrmOrderRelatedPackageListDetail
                 If myBand.Columns.Exists(ColumnName) Then
                     myBand.Columns(ColumnName).Hidden = True
                 End If
+                Return True
             Else
                 Return False
             End If
@@ -71,12 +72,12 @@ Public Class FrmOrderRelatedPackageListDetail
     End Function
 
     ''' <summary>
-    ''' Reflects only the edits currently in amcFields, not datasets already stored in
+    ''' Reflects the edits currently in amcFields and the datasets already stored in
     ''' m_lstAmcFieldsDatatable.
     ''' </summary>
     Public Overrides ReadOnly Property HasChanges() As Boolean
         Get
-            Return Me.amcFields.HasChanges
+            Return Me.amcFields.HasChanges OrElse m_lstAmcFieldsDatatable.Count > 0
         End Get
     End Property
 #End Region
@@ -339,6 +340,7 @@ Public Class FrmOrderRelatedPackageListDetail
                 End If
             Else
                 DisplayMessage.ShowMessage(Me, "The " & packageTypeRecordName & " related to this package has been deleted.", "Record not found", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Information, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
+                frmMain.Dispose() : frmMain = Nothing
             End If
         Else
             If Not frmMain.ShowForm(recordGuid) Then
