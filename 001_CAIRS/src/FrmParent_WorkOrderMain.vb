@@ -880,6 +880,7 @@ Public Class FrmParent_WorkOrderMain
             frm.Dispose()
         Else
             DisplayMessage.ShowMessage("No components of type " & key)
+            frm.Dispose()
         End If
         ReloadRecords()
     End Sub
@@ -1083,7 +1084,7 @@ Public Class FrmParent_WorkOrderMain
                 Exit Sub
             End If
             If m_frmDetails IsNot Nothing Then
-                If ComponentList.Count > 0 Then
+                If DetailForm.HasPackages Then
                     Dim question As String = "There are components configured for this Work Order.  Cancelling this order will not undo any changes you have made to existing components or remove newly added components. To remove or undo changes, open the component from the Components Pane and make required changes. To continue cancelling this order click YES."
                     Dim response As DialogResult = CType(DisplayMessage.ShowMessage(question, MsgBoxStyle.YesNo, "Configured Components"), DialogResult)
                     If response = Windows.Forms.DialogResult.Yes Then
@@ -1576,7 +1577,7 @@ Public Class FrmParent_WorkOrderMain
     End Property
 
     Friend Sub DestroyPendingAdjustableFields()
-        m_lstPendingComponents = Nothing
+        m_AdjustableFieldsFromOutside = Nothing
     End Sub
     Private m_AdjustableFieldsFromOutside As DTO.View.WorkOrderAdjustable.DTOBasic = Nothing
     Private Sub BuildComponentFromOutsideData(existingComponent As BuildWoFromOutside)
