@@ -162,7 +162,7 @@ Public Class FrmPaymentHistoryMenu2
             summaryBand.Summaries.Add("TTotals", Infragistics.Win.UltraWinGrid.SummaryType.Sum, summaryBand.Columns(0), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
 
             'Add Total Program
-            summaryBand.Summaries.Add("TTrans", Infragistics.Win.UltraWinGrid.SummaryType.Sum, summaryBand.Columns(sPaymentFiscalYear), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
+            summaryBand.Summaries.Add("TTrans", Infragistics.Win.UltraWinGrid.SummaryType.Sum, summaryBand.Columns(sPaymentCount), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
 
             'Add Total Dollar Amount Due
             summaryBand.Summaries.Add("TAmtDue", Infragistics.Win.UltraWinGrid.SummaryType.Sum, summaryBand.Columns(sPaymentDollarAmountDue), Infragistics.Win.UltraWinGrid.SummaryPosition.UseSummaryPositionColumn)
