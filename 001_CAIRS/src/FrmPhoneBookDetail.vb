@@ -56,6 +56,7 @@ Public Class FrmPhoneBookDetail
         LoadFrequentSearchTagList(GuidHelper.ObjectToGuid(detailRecordValue))
 
         'Set device
+        m_setDeviceLoadGuid = Guid.Empty
         amcSetDevice.DisplayData = Nothing
         amcSetDevice.LoadException = New InformationMessageException("Initializing ...")
 
@@ -483,6 +484,8 @@ Public Class FrmPhoneBookDetail
         End While
     End Sub
 
+    Private m_setDeviceLoadGuid As Guid = Guid.Empty
+
     Private Sub LoadRelatedSetDeviceListing()
         ' Reads the first row of the phone book control. This expects the detail load to have
         ' produced a row.
@@ -507,14 +510,17 @@ Public Class FrmPhoneBookDetail
             If fieldDirectoryLineGuid <> Guid.Empty Then
                 Dim infoPhoneBook As ModelState = New ModelState("DirectoryLinePhoneBookLookup.SELECT")
                 infoPhoneBook.HashTable("GUID") = fieldDirectoryLineGuid
+                m_setDeviceLoadGuid = fieldDirectoryLineGuid
                 WinController.TransferControlAsync(infoPhoneBook, AddressOf LoadRelatedSetDeviceListingComplete)
             ElseIf fieldAs5300Guid <> Guid.Empty Then
                 Dim infoPhoneBook As ModelState = New ModelState("As5300PhoneBookLookup.SELECT")
                 infoPhoneBook.HashTable("GUID") = fieldAs5300Guid
+                m_setDeviceLoadGuid = fieldAs5300Guid
                 WinController.TransferControlAsync(infoPhoneBook, AddressOf LoadRelatedSetDeviceListingComplete)
             ElseIf fieldCiscoGuid <> Guid.Empty Then
                 Dim infoPhoneBook As ModelState = New ModelState("CiscoPhoneBookLookup.SELECT")
                 infoPhoneBook.HashTable("GUID") = fieldCiscoGuid
+                m_setDeviceLoadGuid = fieldCiscoGuid
                 WinController.TransferControlAsync(infoPhoneBook, AddressOf LoadRelatedSetDeviceListingComplete)
             End If
         End If
@@ -524,6 +530,11 @@ Public Class FrmPhoneBookDetail
         ' This is an async callback. The form may have been closed before the device listing
         ' returns.
         If IsDisposed Then
+            Exit Sub
+        End If
+
+        ' A listing requested for an earlier record is ignored.
+        If GuidHelper.ObjectToGuid(modelLoad.HashTable("GUID")) <> m_setDeviceLoadGuid Then
             Exit Sub
         End If
 
@@ -635,7 +646,7 @@ Public Class FrmPhoneBookDetail
             Return True
         End If
 
-        Return amcSetDevice.Save("DirectoryLinePhoneBookLookup.UPDATE", True, True)
+        Return amcSetDevice.Save(amcSetDevice.DisplayData.Tables(0).TableName & ".UPDATE", True, True)
     End Function
 
 #End Region
