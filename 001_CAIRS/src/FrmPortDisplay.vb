@@ -216,10 +216,16 @@ Public Class FrmPortDisplay
         If dropRow Is Nothing Then
             Return
         End If
-        Dim selectedRows As SelectedRowsCollection = DirectCast(e.Data.GetData(GetType(SelectedRowsCollection)), SelectedRowsCollection)
+        Dim selectedRows As SelectedRowsCollection = TryCast(e.Data.GetData(GetType(SelectedRowsCollection)), SelectedRowsCollection)
+        If selectedRows Is Nothing OrElse selectedRows.Count = 0 Then
+            Return
+        End If
         ' Only the first selected row is checked against the target. The other rows are moved
         ' whatever group they came from.
         Dim firstSelectedRow As UltraGridRow = selectedRows(0)
+        If Not firstSelectedRow.HasParent() Then
+            Return
+        End If
         Dim selectedRowGuid As Guid
         Dim l_portDetail As New Unique.CAIRS.Common.Schema.PortDetail()
         Dim l_newParentPortGroup As New Unique.CAIRS.Common.Schema.PortGroup
@@ -240,7 +246,14 @@ Public Class FrmPortDisplay
 
             ' A group the server does not report as assigned counts as unsaved, and ports cannot
             ' move into it.
-            If IsPortGroupNew(parentRowGuid) Then
+            Dim l_isNew As Boolean
+            Try
+                l_isNew = IsPortGroupNew(parentRowGuid)
+            Catch ex As Exception
+                DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
+                Return
+            End Try
+            If l_isNew Then
                 DisplayMessage.ShowMessage("You have to save the newly created group before assigning ports.", MsgBoxStyle.OkOnly, Nothing)
                 Return
             End If
@@ -270,17 +283,14 @@ Public Class FrmPortDisplay
     End Sub
 
     ''' <summary>
-    ''' Errors from the lookup are swallowed. If "IsAssigned" is then missing, CBool(Nothing) is
+    ''' Errors from the lookup are passed to the caller. If "IsAssigned" is missing, CBool(Nothing) is
     ''' False, so the group is treated as new and the drop is refused.
     ''' </summary>
     Private Function IsPortGroupNew(ByVal portGroupGuid As Guid) As Boolean
         Dim l_model As New ModelState("PortGroup.LIST.IsNewGroup")
         l_model.HashTable.Add("GUID", m_treeController.PrimarySearchGuid)
         l_model.HashTable.Add("PortGroupGUID", portGroupGuid)
-        Try
-            WinController.TransferControl(l_model)
-        Catch ex As Exception
-        End Try
+        WinController.TransferControlNoUI(l_model)
         If CBool(l_model.HashTable("IsAssigned")) Then
             Return False
         Else
