@@ -81,6 +81,9 @@ Public Class FrmProfileMenuActionListDetail
         If Not WinController.TransferControl(ms, Me, True) Then Return False
 
         Me.m_modelActions = ms.GetInternalModelStateByActionKey("Profiles.SELECT.SelectActionAssociation")
+        ' Action groups are rebuilt from the newly loaded associations on the next action load.
+        Me.m_dictDataActions = Nothing
+        Me.m_dsAllActions = Nothing
         ' m_modelMenus must be set before LoadDataForMenu, because the tree initializer reads its
         ' dataset.
         Me.m_modelMenus = ms.GetInternalModelStateByActionKey("Profiles.SELECT.SelectMenuAssociation")
@@ -813,7 +816,7 @@ Public Class FrmProfileMenuActionListDetail
             ' This commits any cell still in edit mode, so its value is counted in HasChanges.
             Me.grdActions.UltraGrid.UpdateData()
 
-            If Me.m_dsAllActions.HasChanges Then Return True
+            If Me.m_dsAllActions IsNot Nothing AndAlso Me.m_dsAllActions.HasChanges Then Return True
 
             Return False
         End Get
@@ -895,7 +898,7 @@ Public Class FrmProfileMenuActionListDetail
 
     ' Saves association updates 
     Private Function SaveData_Actions() As Boolean
-        If Not Me.m_dsAllActions.HasChanges Then Return True
+        If Me.m_dsAllActions Is Nothing OrElse Not Me.m_dsAllActions.HasChanges Then Return True
 
         ' Generate dataset of changes
         Dim schProfileAssociation As New Schema.ProfileActionAssociation
