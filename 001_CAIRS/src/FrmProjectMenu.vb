@@ -292,7 +292,7 @@ Public Class FrmProjectMenu
     Private Sub AddIsClosedSearch(ByVal searchGroup As Group, ByVal tableName As String, ByVal fnCloseDate As String)
         ' Current requests only match rows with no close date. History only matches rows that have
         ' one.
-        If m_DisplayOption = FormDisplayOptions.AllRequests Then
+        If m_Settings.ActionItems.List.Key = "PortalRequest.LIST.Current" Then
             ' The field is given as "table.field", for example "WorkProject.CloseDate".
             searchGroup.AddItemToSearch(Item.NewIsNullSearch(tableName & "." & fnCloseDate, True))
         Else
