@@ -45,11 +45,11 @@ Public Class FrmRecordLayoutTabDetail
             End If
 
             Me.UltraTabControl1.Tabs.Clear()
+            CurrentPane = Nothing
 
             For Each pane As Unique.Meta.Record.Pane In pl.Layout.Panes
                 Dim tab As Infragistics.Win.UltraWinTabControl.UltraTab = Me.UltraTabControl1.Tabs.Add(pane.MetadataKey, pane.Caption)
-                ' Only the first refresh picks the first pane. Later refreshes keep the earlier
-                ' CurrentPane and activate no tab here.
+                ' Each refresh picks the first pane of the current layout and activates its tab.
                 If CurrentPane Is Nothing Then
                     CurrentPane = pane
                     tab.Active = True
