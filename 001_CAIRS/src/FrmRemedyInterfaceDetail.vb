@@ -230,7 +230,7 @@ Public Class FrmRemedyInterfaceDetail
         If e.Cell.Column.Key <> rc.RemedyInterface.FnWSDLTemplateClientPathandFile(False) Then Exit Sub
 
 
-        Dim fileDialog As New OpenFileDialog
+        Using fileDialog As New OpenFileDialog
 
         With fileDialog
             .DefaultExt = "XML"
@@ -242,6 +242,7 @@ Public Class FrmRemedyInterfaceDetail
         If fileDialog.ShowDialog() <> DialogResult.Cancel Then
             amcDetails.CurrentFieldValue(rc.RemedyInterface.FnWSDLTemplateClientPathandFile(False), True, False, False) = fileDialog.FileName
         End If
+        End Using
 
     End Sub
     Private Sub ResetRemedyMethodList(ByVal forcedReload As Boolean, Optional ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs = Nothing)
