@@ -80,7 +80,13 @@ Public Class FrmReportToUnique
     ''' True only when a fixed public host answers one ping within 1000 ms.
     ''' </summary>
     Private Function IsConnected() As Boolean
-        Return My.Computer.Network.Ping("google.com", 1000)
+        Try
+            Return My.Computer.Network.Ping("google.com", 1000)
+        Catch ex As System.Net.NetworkInformation.PingException
+            Return False
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
     End Function
 
     Private Sub btnSend_Click(sender As Object, e As EventArgs) Handles btnSend.Click
@@ -112,7 +118,7 @@ Public Class FrmReportToUnique
             New Data.DataColumn(GeminiColumns.DateCreated),
             New Data.DataColumn(GeminiColumns.DateRevised)})
 
-        Return GetIssueData
+        Return dtIssue
     End Function
 
     Private Sub GetIssue()
