@@ -298,6 +298,7 @@ Partial Public Class FrmSMAMain
 
     Private Sub PrintDocument()
         Dim prntDlg As PrintDialog = New PrintDialog()
+        prntDlg.Document = PrintDocument1
 
         If prntDlg.ShowDialog(Me) = DialogResult.OK Then
             PrintDocument1.Print()
