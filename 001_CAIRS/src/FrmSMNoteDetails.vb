@@ -58,8 +58,10 @@ Public Class FrmSMNoteDetails
         ' Add any initialization after the InitializeComponent() call.
         Me.m_setGuid = setGUID
         Me.m_setNoteGUID = setNoteGUID
-        Me.m_modState = New ModelState("SetNotes.UPDATE")
+        Me.m_modState = New ModelState("SetNotes.SELECT")
+        Me.m_modState.HashTable("GUID") = setNoteGUID
         Me.m_reloadNotes = p_reloadNotesCallBack
+        InitForm()
     End Sub
 
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
