@@ -71,12 +71,13 @@ Public Class FrmSaveCertificate
     ''' </summary>
     Private Function ValidateCertificate() As Boolean
 
+        Dim personalCertificateStore As New X509Certificates.X509Store("my", System.Security.Cryptography.X509Certificates.StoreLocation.CurrentUser)
+
         Try
 
             Dim collection As X509Certificates.X509Certificate2Collection
             Dim foundCert As System.Security.Cryptography.X509Certificates.X509Certificate2
 
-            Dim personalCertificateStore As New X509Certificates.X509Store("my", System.Security.Cryptography.X509Certificates.StoreLocation.CurrentUser)
             ' OpenExistingOnly makes Open throw instead of creating a missing store; the Catch
             ' below handles it.
             personalCertificateStore.Open(System.Security.Cryptography.X509Certificates.OpenFlags.ReadWrite Or System.Security.Cryptography.X509Certificates.OpenFlags.OpenExistingOnly)
@@ -103,6 +104,8 @@ Public Class FrmSaveCertificate
             DisplayMessage.Show("There was a error validating your certificate.  Check location and/or expiration of certificate." + vbCrLf + vbCrLf + ex.Message, _
                    Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             m_certificateSuccess = False
+        Finally
+            personalCertificateStore.Close()
         End Try
 
         Return m_certificateSuccess
