@@ -65,7 +65,7 @@ Public Class FrmServiceManagerDetail
             Me.FormLayoutConfigKey = Me.GetType.Name + "-" + showOffTimeSchedule.ToString
             Me.FormLayoutUltraDockManager = Me.UltraDockManager1
         End If
-        ' Status loads asynchronously. A call while one is still pending is ignored.
+        ' Status loads asynchronously. A call while one is still pending is requested again once it completes.
         Me.LoadStatusBegin()
         ObjectHelper.DisposeExistingObject(Me.m_treeRunTime)
         Me.m_treeRunTime = New UniqueGridTreeController(grdPendingRuntime.UltraGrid, New UniqueActionSet(New Common.Actions.ServiceManagerRuntime, Nothing))
@@ -191,6 +191,7 @@ Public Class FrmServiceManagerDetail
                                     </Div>
                 Me.ShowDescription(x)
             Case "Toll Ticket Control Numbers Creator"
+                Me.ShowDescription(String.Empty)
             Case "Call Record Auto Archive"
                 Dim x As XElement = <Div>
                                         <h2>Call Record Auto Archive</h2>
@@ -286,8 +287,12 @@ Public Class FrmServiceManagerDetail
     ''' True from the request until its callback runs. It keeps a single status load in flight.
     ''' </summary>
     Private m_inStatusLoad As Boolean
+    Private m_statusReloadNeeded As Boolean
     Private Sub LoadStatusBegin()
-        If Me.m_inStatusLoad Then Return
+        If Me.m_inStatusLoad Then
+            Me.m_statusReloadNeeded = True
+            Return
+        End If
         Me.m_inStatusLoad = True
         Dim stLoad As New Unique.Utilities.ModelState("ServiceManagerConfiguration.SELECT.Status")
         stLoad.HashTable("GUID") = Me.amcDetails.CurrentFieldValue("GUID", True, False, False)
@@ -300,6 +305,11 @@ Public Class FrmServiceManagerDetail
     Private Sub LoadStatusCompleted(sender As Object, modelLoad As Unique.Utilities.ModelState)
         Me.m_inStatusLoad = False
         If Me.IsDisposed Then Return
+        If Me.m_statusReloadNeeded Then
+            Me.m_statusReloadNeeded = False
+            Me.LoadStatusBegin()
+            Return
+        End If
 
         ' Assigned on success too, so a Nothing exception clears an earlier error display.
         Me.amcStatus.LoadException = modelLoad.Exception
