@@ -78,6 +78,7 @@ Public Class FrmSetDevicesList
             If state.HashTable.Item("ReturnValue") Then
                 ' close form if no problems with trying to delete record
                 owner.ParentForm.Close()
+                Return True
             End If
         Catch ex As Exception
             ' Delete errors are shown against this list screen, not against the edit form.
