@@ -521,6 +521,7 @@ Public Class FrmSetManagementList
             Case "SETDELETE"
                 Dim f As New FrmConfSetMassDelete
                 f.ShowDialog()
+                f.Dispose()
                 DisplayMessage.ShowMessage("Complete", MsgBoxStyle.OkOnly, Nothing)
                 CallBack()
             Case Else
@@ -601,7 +602,7 @@ Public Class FrmSetManagementList
         Private ReadOnly Property GetDataForField(fieldName As String) As Object
             Get
                 If m_rowFromPickList IsNot Nothing Then
-                    Return GuidHelper.ObjectToGuid(m_rowFromPickList.Cells(fieldName).Value)
+                    Return m_rowFromPickList.Cells(fieldName).Value
                 ElseIf m_drFromServer IsNot Nothing Then
                     Return m_drFromServer.Item(fieldName)
                 Else
