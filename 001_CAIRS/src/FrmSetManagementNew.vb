@@ -266,7 +266,9 @@ Partial Public Class FrmSetManagementNew
   ''' </summary>
   Private Sub FrmSetManagementNew_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     Dim ctrl As Control
-    For Each ctrl In Controls
+    Dim ctrls(Controls.Count - 1) As Control
+    Controls.CopyTo(ctrls, 0)
+    For Each ctrl In ctrls
       EventHelper.RemoveAllEventHandlers(ctrl)
       ctrl.Dispose()
     Next
@@ -461,7 +463,7 @@ Partial Public Class FrmSetManagementNew
   ''' </summary>
   Private Function CheckForExistingWoItems() As Boolean
     GetExistingOrdersAndTroubles()
-    If m_FrmListRelatedOrdersAndTroubles.GetTroublesAndOrdersList.Tables(0).Rows.Count > 0 Then
+    If m_FrmListRelatedOrdersAndTroubles IsNot Nothing AndAlso m_FrmListRelatedOrdersAndTroubles.GetTroublesAndOrdersList.Tables(0).Rows.Count > 0 Then
       Dim NewForm As New frmOtherOrdersAndTroubles
       NewForm.UpdateLabelText("The number is already attached to these orders/troubles.  Would you like add a new order/trouble with this number?")
       Return NewForm.ShowExistingOrdersAndTroubles(m_FrmListRelatedOrdersAndTroubles.GetTroublesAndOrdersList)
@@ -489,8 +491,8 @@ Partial Public Class FrmSetManagementNew
   End Sub
 
   ''' <summary>
-  ''' One listings form is kept per listing GUID and loaded by directory number GUID. The forms stay
-  ''' in the dictionary after they are closed, and SaveAll saves each of them.
+  ''' One listings form is kept per listing GUID and loaded by directory number GUID. A form is
+  ''' removed from the dictionary when it closes, and SaveAll saves each open one.
   ''' </summary>
   Private Sub LaunchMultipleListings()
     Dim confSet As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
@@ -511,6 +513,7 @@ Partial Public Class FrmSetManagementNew
       newForm.LoadData(dirGuid)
       newForm.Show()
       _listings.Add(listingGuid, newForm)
+      AddHandler newForm.FormClosed, Sub() _listings.Remove(listingGuid)
 
     End If
     _listings(listingGuid).Activate()
@@ -582,6 +585,7 @@ Partial Public Class FrmSetManagementNew
 
     Dim confSet As ConfiguredSetDevice = DirectCast(m_frmDetails, FrmConfSetDetailsNew).confSet
     If m_dataSync Is Nothing Then
+      If confSet.SelectedAppearance Is Nothing Then Return
       m_dataSync = New FrmSwitchDataSync(confSet.SelectedAppearance.ToString)
       m_dataSync.MdiParent = Me
       m_dataSync.stbFormStatus.Text = "Please select a single set sync only"
@@ -612,9 +616,10 @@ Partial Public Class FrmSetManagementNew
     AddHandler sc.RequestFailed, AddressOf SwitchRequestFailed
     AddHandler sc.RequestSucceeded, AddressOf SwitchRequestCompletedSuccessfully
 
-    ' The handlers stay attached for the life of this form and are only removed when it closes.
+    ' The handlers are removed when the dialog closes, or when this form closes if that comes first.
     ' Each Go call adds one more closing entry.
     m_formClosingMethods.Add(Sub()
+                               If sc Is Nothing Then Return
                                RemoveHandler sc.RequestFailed, AddressOf SwitchRequestFailed
                                RemoveHandler sc.RequestSucceeded, AddressOf SwitchRequestCompletedSuccessfully
                                sc = Nothing
@@ -622,6 +627,10 @@ Partial Public Class FrmSetManagementNew
     ' ShowDialog blocks until the dialog closes. The request handlers run during the dialog and
     ' set _scriptStatus, so the Select below reads the final result of the whole run.
     sc.ShowDialog()
+    RemoveHandler sc.RequestFailed, AddressOf SwitchRequestFailed
+    RemoveHandler sc.RequestSucceeded, AddressOf SwitchRequestCompletedSuccessfully
+    sc.Dispose()
+    sc = Nothing
 
     ' Passes the DataSet, as changed by the handlers (rows deleted, RequestIds renewed), back
     ' through the Scripts property.
@@ -1097,6 +1106,13 @@ Partial Public Class FrmSetManagementNew
     Else
       Dim newnotes As New FrmSMNoteList(_setGuid)
       AddHandler newnotes.AsyncLoadCompletedEvent, AddressOf UpdateNoteButtonLoadCompleted
+      AddHandler newnotes.AsyncLoadCompletedEvent, Sub()
+                                                     If newnotes IsNot Nothing Then
+                                                       RemoveHandler newnotes.AsyncLoadCompletedEvent, AddressOf UpdateNoteButtonLoadCompleted
+                                                       newnotes.Dispose()
+                                                       newnotes = Nothing
+                                                     End If
+                                                   End Sub
 
       m_formClosingMethods.Add(Sub()
                                  If newnotes IsNot Nothing AndAlso Not newnotes.IsDisposed Then
