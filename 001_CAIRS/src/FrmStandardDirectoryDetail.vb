@@ -647,11 +647,13 @@ Public Class FrmStandardDirectoryDetail
             lstExport.Add(New CAIRS.ControlUtilities.Export.ExportableObject(Me.m_treeCiscoSet, "Cisco Sets"))
         End If
 
-        If Me.m_treeCaltetixSet.IsDataInitialized AndAlso Me.m_treeCaltetixSet.PrimaryBand.RowCount > 0 Then
+        If Me.m_treeCaltetixSet IsNot Nothing AndAlso Me.m_treeCaltetixSet.IsDataInitialized AndAlso Me.m_treeCaltetixSet.PrimaryBand.RowCount > 0 Then
             lstExport.Add(New CAIRS.ControlUtilities.Export.ExportableObject(Me.m_treeCaltetixSet, "CALTETIX Sets"))
         End If
 
-        lstExport.Add(New CAIRS.ControlUtilities.Export.ExportableObject(Me.m_treeRelatedSet, "Related Sets"))
+        If Me.m_treeRelatedSet IsNot Nothing Then
+            lstExport.Add(New CAIRS.ControlUtilities.Export.ExportableObject(Me.m_treeRelatedSet, "Related Sets"))
+        End If
 
     End Sub
     Private Sub FrmStandardDirectoryDetail_ParentChanged(sender As Object, e As EventArgs) Handles Me.ParentChanged
