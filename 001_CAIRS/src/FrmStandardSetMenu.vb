@@ -136,6 +136,7 @@ Public Class FrmStandardSetMenu
                 ' Closing the option box without choosing also yields a value other than the
                 ' remove-all text, so it counts as Cancel.
                 If selOption <> removeAllPhonesOption Then Return False
+                Return True
             Else
                 ' Confirm that the user is ok with just processing the grid.                    
                 msg &= vbNewLine & vbNewLine + "Remove Cisco Sets marked as deleted matching current search criteria?  Cisco Sets that have not been marked as deleted will not be removed by this process."
