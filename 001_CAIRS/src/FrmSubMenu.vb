@@ -86,6 +86,7 @@ Public Class FrmSubMenu
 
         SubMenuControl1.NavViewModel = m_groupNavControl.NavModel
         SubMenuControl1.BoundMenu = m_e.MenuItem
+        m_alreadyLoaded = True
 
         SetFormFocus()
     End Sub
