@@ -254,7 +254,7 @@ Public Class FrmSwitchConnectionDetails
             DisplayMessage.Show("Please select an item to delete.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If
-        Dim isSuccess As Boolean = ExecuteDeleteRecord(recordGuid, Me, True)
+        Dim isSuccess As Boolean = ExecuteDeleteRecord(recordGuid, frmOwner, showWarning)
         If isSuccess Then
             ' The list is refreshed only after a successful delete.
             LoadList(Me.SearchGuid)
@@ -396,6 +396,8 @@ Public Class FrmSwitchConnectionDetails
         If Not e.Row.Cells(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Dedicated_SMA.ToString).Value Is DBNull.Value AndAlso _
             CBool(e.Row.Cells(Unique.CAIRS.Common.Schema.SwitchConnection.Fields.Dedicated_SMA.ToString).Value) Then
             e.Row.Cells("SMA").Value = "SMA"
+        Else
+            e.Row.Cells("SMA").Value = Nothing
         End If
     End Sub
 
@@ -409,6 +411,7 @@ Public Class FrmSwitchConnectionDetails
         ' saves.
         detailsForm = New Frm_SwitchConnectionDetails(m_thisGUID, Me.DataSetForList.Tables(0), selectedGuid, New Frm_SwitchConnectionDetails.ReloadConnectionListDelegate(AddressOf ReloadConnctionList))
         detailsForm.ShowDialog()
+        detailsForm.Dispose()
     End Sub
 
 #End Region
