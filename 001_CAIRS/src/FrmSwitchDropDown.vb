@@ -142,6 +142,7 @@ Public Class FrmSwitchDropDown
                         ' reset it
                         RaiseEvent SwitchChanged(GetSwitchGuid(newValue), GetSwitchType(newValue), True)
                         m_switchGuid = GetSwitchGuid(newValue)
+                        m_switchType = GetSwitchType(newValue)
                         Me.DialogResult = DialogResult.OK
                         Me.Close()
                     Else
@@ -152,6 +153,7 @@ Public Class FrmSwitchDropDown
                     ' reset it
                     RaiseEvent SwitchChanged(GetSwitchGuid(newValue), GetSwitchType(newValue), False)
                     m_switchGuid = GetSwitchGuid(newValue)
+                    m_switchType = GetSwitchType(newValue)
                     Me.DialogResult = DialogResult.OK
                     Me.Close()
                 End If
