@@ -76,7 +76,7 @@ Public Class FrmSwitchFeatureExportMenu
 
     Private Sub DoFeatureExportAllInOne(ByVal actionkey As String)
 
-        Dim saveFileDialog1 = New SaveFileDialog()
+        Using saveFileDialog1 = New SaveFileDialog()
         saveFileDialog1.CheckPathExists = True
 
 
@@ -107,6 +107,7 @@ Public Class FrmSwitchFeatureExportMenu
         DisplayMessage.ShowMessage("Feature Export complete", MsgBoxStyle.Information, Nothing)
         ' Opens the folder that holds the export, not the file itself.
         System.Diagnostics.Process.Start(FilePath)
+        End Using
 
     End Sub
 
