@@ -452,7 +452,7 @@ Public Class FrmSwitchPortAddRange
 
                 ' The warning goes through WarningNotification, which PortRangeActionBase shows as
                 ' a message box; the rows generated so far are still returned.
-                If intRecordsInserted > intMaxRecords Then
+                If intRecordsInserted >= intMaxRecords AndAlso strPortName <> String.Empty Then
                     RaiseEvent WarningNotification(Me, New WarningEventArgs("Too many results in range.  Only the first 5000 port names were generated."))
                     Exit While
                 End If
@@ -463,7 +463,7 @@ Public Class FrmSwitchPortAddRange
 
         Private Function GetNextPortName(ByVal currentPortName As String, ByVal startRange As Char(), ByVal endRange As Char(), ByVal mask As Char()) As String
             ' Reaching the ending name returns an empty string, which ends the generation loop.
-            If currentPortName = New String(endRange) Then Return String.Empty
+            If String.Equals(currentPortName, New String(endRange), StringComparison.OrdinalIgnoreCase) Then Return String.Empty
 
             Dim portChars As Char() = currentPortName.ToCharArray()
             Dim sbNewPort As System.Text.StringBuilder = New System.Text.StringBuilder(currentPortName.Length)
