@@ -102,6 +102,7 @@ Public Class FrmSwitchProgress
                     ' Any other status keeps polling: wait one second, then ask again. The number
                     ' of polls has no upper bound.
                     Thread.Sleep(1000)
+                    Application.DoEvents()
 
             End Select
 
