@@ -159,6 +159,9 @@ Public Class FrmSwitchProgressNew
         Dim parameters As New Object
         parameters = locParameters
         Dim t As New System.Threading.Thread(AddressOf Me.DoProgress)
+        ' The window handle must exist before polling starts, so calls from the polling thread
+        ' are marshalled to this thread and wait for the modal loop below.
+        Dim formHandle As IntPtr = Me.Handle
         t.Start(parameters)
 
         ' Blocks until AddFormToControls closes the form. The polling thread is already running,
