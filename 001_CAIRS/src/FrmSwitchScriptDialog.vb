@@ -321,9 +321,14 @@ Public Class FrmSwitchScriptDialog
                 ' its parameter rows through RequestIDRelate, and then one retry. A second failure
                 ' becomes ReturnValue False.
                 If ex.Message.Contains("UK_SwitchRequest_GUID") Then
+                    Dim prevRequestGuid As Guid = Guid.Empty
                     For Each row As DataRow In Me.ScriptsToSchedule.Tables(0).Rows
                         Dim newRequestGuid As Guid = Guid.NewGuid()
                         row("RequestId") = newRequestGuid
+                        If prevRequestGuid <> Guid.Empty Then
+                            row([Enum].GetName(GetType(SwitchRequest.Fields), 8)) = prevRequestGuid
+                        End If
+                        prevRequestGuid = newRequestGuid
                         Dim childrows() As DataRow = row.GetChildRows("RequestIDRelate")
                         For Each cRow As DataRow In childrows
                             cRow("RequestId") = newRequestGuid
@@ -582,6 +587,7 @@ Public Class FrmSwitchScriptDialog
     Private Sub btnWebRequest_Click(sender As Object, e As EventArgs) Handles btnWebRequest.Click
         If String.IsNullOrEmpty(_AsiUrl) Then
             MsgBox("The system setting, 'Switch.ASI Url' is not set.  You cannot make a web request unless a valid URL is specified.")
+            Exit Sub
         End If
 
         If Not DoNumberParameterCheck() Then
@@ -592,6 +598,9 @@ Public Class FrmSwitchScriptDialog
         ' SendToSwitch(scriptDs) reads this, sends the ASI URL and skips the progress dialog.
         IsWebRequest = True
         Me.TryCatchWrapperForSwitchRequest()
+        ' Kept when the dialog closes, since Frm_SwitchSyncProjectMain reads it after a Yes; reset
+        ' while the dialog stays open, so a later Continue is an ordinary send.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.None Then IsWebRequest = False
 
     End Sub
 
@@ -668,10 +677,12 @@ Public Class FrmSwitchScriptDialog
                 Try
                     success = SendToSwitch(sendToSwitchDs)
                     If Not success Then
+                        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
                         Exit Sub
                     End If
                 Catch ex As Exception
                     DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
+                    Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
                     Exit Sub
                 End Try
             Else
