@@ -16,7 +16,7 @@ Public Class FrmSwitchScriptHistory
 
     ''' <summary>
     ''' Shared, so every open instance sees one value. The tree controller setup below reads this
-    ''' field, not the constructor argument.
+    ''' field only when the action set has no list key yet.
     ''' </summary>
     Public Shared displayList As String = ""
     Public Sub New(Optional ByVal p_displayList As String = "")
@@ -74,10 +74,13 @@ Public Class FrmSwitchScriptHistory
         m_treeReference = treeController
 
         ' The list key must be set before the base call below, because that call loads the data.
-        If displayList = "Detail" Then
-            p_actionSet.ListActionKey = "SwitchScriptHistory.LIST.Detail"
-        Else
-            p_actionSet.ListActionKey = "SwitchScriptHistory.LIST"
+        ' A key already set from the constructor argument is kept.
+        If String.IsNullOrEmpty(p_actionSet.ListActionKey) Then
+            If displayList = "Detail" Then
+                p_actionSet.ListActionKey = "SwitchScriptHistory.LIST.Detail"
+            Else
+                p_actionSet.ListActionKey = "SwitchScriptHistory.LIST"
+            End If
         End If
 
         ' The next line calls LoadData - keep this here to avoid double data loading
