@@ -14,7 +14,7 @@ Public Class FrmSwitchWarmLineIndex
 		InitializeComponent()
 	End Sub
 	Public Sub New(customCaption As String)
-		MyBase.New(New UniqueActionSet(New Unique.CAIRS.Common.Actions.SwitchHotLineIndex(), customCaption), True, True)
+		MyBase.New(New UniqueActionSet(New Unique.CAIRS.Common.Actions.SwitchWarmLineIndex(), customCaption), True, True)
 		InitializeComponent()
 	End Sub
 
