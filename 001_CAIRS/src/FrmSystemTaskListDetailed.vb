@@ -20,8 +20,9 @@ Public Class FrmSystemTaskListDetailed
 
         Friend Overrides Sub DoubleClickRow(sender As Object, e As ControlUtilities.GridTreeController.UniqueGridTreeController.DoubleClickRowEventArgs)
             ' Opens the task for the double-clicked row as a modal dialog.
-            Dim taskForm As New FrmReportToUnique(e.RowManager.RelatedDataRow())
-            taskForm.ShowDialog()
+            Using taskForm As New FrmReportToUnique(e.RowManager.RelatedDataRow())
+                taskForm.ShowDialog()
+            End Using
         End Sub
 
         Private Class TasksFactory
