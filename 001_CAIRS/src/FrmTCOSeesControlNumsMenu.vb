@@ -129,8 +129,8 @@ Public Class FrmTCOSeesControlNumsMenu
                 BandToIterate = ultraGridCalls.DisplayLayout.Bands(0)
             Else
                 TotalsBand = ultraGridCalls.DisplayLayout.Bands(0)
-                ' Non-simple views require at least two bands, because Bands(1) is read directly.
-                BandToIterate = ultraGridCalls.DisplayLayout.Bands(1)
+                ' Bands(1) is read only when the grid has a second band.
+                If ultraGridCalls.DisplayLayout.Bands.Count > 1 Then BandToIterate = ultraGridCalls.DisplayLayout.Bands(1)
             End If
             If TotalsBand Is Nothing Then Exit Sub
 
