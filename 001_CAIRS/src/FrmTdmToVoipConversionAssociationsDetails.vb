@@ -518,12 +518,11 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
     Private Sub AddDropdownListToRow(row As UltraGridRow, valList As ValueList, field As String, ByRef UltraGrid1 As UltraWinGrid.UltraGrid)
         'Lets actually try to add the string to the value list if the string is not there...
         Dim col As UltraGridColumn = row.Band.Columns(field)
-        ' The column is shared by all rows of the band, so each call replaces its list. The final
-        ' list is a fresh clone plus the first row's value.
-        col.ValueList = CType(valList.Clone(), ValueList)
-        ' Rows(0) exists because this runs only inside the row loop. Hidden columns get no extra
-        ' value.
-        If col.Hidden = False Then AddToDropDownValueListWhenNotPresent(col.ValueList, Convert.ToString(UltraGrid1.Rows(0).Cells(row.Band.Columns.Item(field)).Value))
+        ' The column is shared by all rows of the band, so the list is cloned once, on the first
+        ' row, and each row then adds its own value.
+        If row.Index = 0 OrElse col.ValueList Is Nothing Then col.ValueList = CType(valList.Clone(), ValueList)
+        ' Hidden columns get no extra value.
+        If col.Hidden = False Then AddToDropDownValueListWhenNotPresent(col.ValueList, Convert.ToString(row.Cells(row.Band.Columns.Item(field)).Value))
         col.Style = ColumnStyle.DropDown
         col.ButtonDisplayStyle = UltraWinGrid.ButtonDisplayStyle.Always
     End Sub
@@ -590,7 +589,7 @@ Public Class FrmTdmToVoipConversionAssociationsDetails
             Return
         End If
         ' Skips items the list already contains.
-        If Not valueList.ValueListItems.Contains(item) Then
+        If valueList.FindString(item.DisplayText) = -1 Then
             valueList.ValueListItems.Add(item)
         End If
     End Sub
