@@ -131,6 +131,7 @@ Public Class FrmTdmToVoipConversionAssociationsMain
             End With
             Me.ShowSubForm(m_AssociationDetails)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub ShowGeneralDetails()
@@ -219,13 +220,13 @@ Public Class FrmTdmToVoipConversionAssociationsMain
         ' Sub forms are saved only if they have been opened and have changes.
         If Not m_AssociationDetails Is Nothing Then
             If m_AssociationDetails.HasChanges Then
-                m_AssociationDetails.SaveDetails(True, True)
+                If Not m_AssociationDetails.SaveDetails(True, True) Then Return False
             End If
         End If
 
         If Not m_AssociationSpreadsheet Is Nothing Then
             If m_AssociationSpreadsheet.HasChanges Then
-                m_AssociationSpreadsheet.SaveDetails(True, True)
+                If Not m_AssociationSpreadsheet.SaveDetails(True, True) Then Return False
             End If
         End If
 
@@ -300,6 +301,7 @@ Public Class FrmTdmToVoipConversionAssociationsMain
         Dim result As DialogResult = secOrder.ShowDialog
         If result = Windows.Forms.DialogResult.OK Then
             ds = BuildDataSetFromSavedJsonFile(secOrder)
+            If ds Is Nothing OrElse ds.Tables.Count <= 0 Then Return
 
             Dim AssSet As Object = Me.AMC.TheGrid.Rows(0).Cells(TDMToVoipAssociationMain.Fields.GUID.ToString).Value
             ' Import data is shown under the current set: its key and switch GUIDs come from the
