@@ -25,9 +25,11 @@ Public Class FrmTdmToVoipFailedItems
             GridControl1.InitControl(ms, False, True, True)
             ' Set up after GridControl1, since the search control is given that grid.
             GridSearchControl1.InitControl(GridControl1, "", True, False)
+            Return True
 
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
+            Return False
         End Try
     End Function
 End Class
