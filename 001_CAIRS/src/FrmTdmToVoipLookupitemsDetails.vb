@@ -61,18 +61,21 @@ Public Class FrmTdmToVoipLookupItemsDetails
         SetInitialMappingAndSpreadSheetValues()
         LoadColumnMapping()
         ReloadSpreadSheetView()
+        Return True
     End Function
 
     Private Sub SetInitialMappingAndSpreadSheetValues()
         Dim ds As DataSet = CType(m_MsSpreadSheetData.HashTable("DataSet"), DataSet)
-        ' Copies only the schema of the first returned table, then drops its first two columns,
+        ' Copies only the schema of the items table (the first returned table on the first load),
+        ' then drops its first two columns,
         ' which UpdateSpreadsheetView fills with a new Guid and the set Guid. What remains is the
         ' list of mappable fields.
-        Dim mappingtable As DataTable = ds.Tables(0).Clone()
+        Dim itemsTable As DataTable = If(ds.Tables.Contains(LOOKUPTABLEITEMS), ds.Tables(LOOKUPTABLEITEMS), ds.Tables(0))
+        Dim mappingtable As DataTable = itemsTable.Clone()
         mappingtable.Columns.RemoveAt(1)
         mappingtable.Columns.RemoveAt(0)
         mappingtable.TableName = MAPPINGTABLENAME
-        ds.Tables(0).TableName = LOOKUPTABLEITEMS
+        itemsTable.TableName = LOOKUPTABLEITEMS
         ' Sets the field directly, so no PropertyChanged is raised here.
         m_HasSpreadsheetData = ds.Tables(LOOKUPTABLEITEMS).Rows.Count > 0
 
@@ -192,6 +195,12 @@ Public Class FrmTdmToVoipLookupItemsDetails
     Private Sub FinishedParsing(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Try
             'Parsing is finished. Remove wait circle
+            If e.Error IsNot Nothing Then
+                amcGridCol.Enabled = False
+                HasSpreadSheetData = False
+                DisplayMessage.ShowErrorForm(Me, e.Error, CType(3, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol), "")
+                Return
+            End If
             Try
                 LoadColumnMapping()
                 amcGridCol.Enabled = True
@@ -215,8 +224,7 @@ Public Class FrmTdmToVoipLookupItemsDetails
             Try
                 xlsxReader.Open()
             Catch ex As Exception
-                DisplayMessage.ShowErrorForm(Me, New Exception("The system could not open the specified file.", ex), CType(3, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol), "")
-                Return
+                Throw New Exception("The system could not open the specified file.", ex)
             End Try
 
             ' The first row is read as the header row. A file with no rows at all stops here.
@@ -246,7 +254,7 @@ Public Class FrmTdmToVoipLookupItemsDetails
                     m_SpreadsheetTable.Rows.Add(drSpreadsheet)
                 End While
             Catch ex As Exception
-                MessageBox.Show(ex.Message)
+                Throw
             Finally
 
             End Try
@@ -339,6 +347,7 @@ Public Class FrmTdmToVoipLookupItemsDetails
         ms.HashTable("DataSet") = lookupItemsCollection
         WinController.TransferControl(ms)
         m_Changes = False
+        Return True
     End Function
 
 End Class
