@@ -44,6 +44,7 @@ Public Class FrmTdmToVoipProjectConversionLog
         m_ProjGuid = projGuid
         Try
             m_treeController = CreateTreeController(Me.GridControl1.UltraGrid, Me.m_actionSet)
+            Return True
         Catch ex As Exception
             ' Errors are shown to the user here and not rethrown.
             DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
