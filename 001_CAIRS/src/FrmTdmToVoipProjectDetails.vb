@@ -330,10 +330,11 @@ Public Class FrmTdmToVoipProjectDetails
 #Region "Set New Checkbox Value"
 
     ''' <summary>
-    ''' Needs a current row. The list is taken from that row's DataView, so it reflects the search
+    ''' Returns an empty list when there is no current row. The list is taken from that row's DataView, so it reflects the search
     ''' filter rather than the whole table.
     ''' </summary>
     Private Function GetGuidListInCurrentView(bs As BindingSource) As List(Of Guid)
+        If bs.Current Is Nothing Then Return New List(Of Guid)
         Dim tbl As DataTable = CType(bs.Current, DataRowView).DataView.ToTable()
         Dim lst As New List(Of Guid)
         For Each row As DataRow In tbl.Rows
