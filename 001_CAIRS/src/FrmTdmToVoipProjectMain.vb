@@ -204,15 +204,16 @@ Public Class FrmTdmToVoipProjectMain : Inherits FrmGenericEditMain
     ' LoadDetailsFormWithNecessaryPropertiesFromMain.
     Dim fromSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.From_SwitchGuid.ToString).Value)
     Dim toSwitchGuid = Unique.Utilities.GuidHelper.ObjectToGuid(AMC.TheGrid.Rows(0).Cells(View.TdmToVoipProjectToSwitch.Fields.To_SwitchGuid.ToString).Value)
-    Dim frm As New FrmSearchExisitingSetsForTdmToVoipProjectImport(fromSwitchGuid, toSwitchGuid)
-    Dim searchTitleSwitchName = frm.SwitchDto.SwitchName
-    frm.GridSearchControl1.BannerLabelText = String.Format("Existing TDM Sets, (Switch: {0})", searchTitleSwitchName)
-    frm.UltraGrid1.DisplayLayout.GroupByBox.Hidden = True
-    ' Import happens only on OK. The details are then reloaded so the imported sets appear.
-    If (frm.ShowDialog() = DialogResult.OK) Then
-      detailForm.ImportNumbers(frm.GetParams(), frm.SearchGroupWithSwitchFilter())
-      detailForm.LoadDetails(Me.GuidFieldValue)
-    End If
+    Using frm As New FrmSearchExisitingSetsForTdmToVoipProjectImport(fromSwitchGuid, toSwitchGuid)
+      Dim searchTitleSwitchName = frm.SwitchDto.SwitchName
+      frm.GridSearchControl1.BannerLabelText = String.Format("Existing TDM Sets, (Switch: {0})", searchTitleSwitchName)
+      frm.UltraGrid1.DisplayLayout.GroupByBox.Hidden = True
+      ' Import happens only on OK. The details are then reloaded so the imported sets appear.
+      If (frm.ShowDialog() = DialogResult.OK) Then
+        detailForm.ImportNumbers(frm.GetParams(), frm.SearchGroupWithSwitchFilter())
+        detailForm.LoadDetails(Me.GuidFieldValue)
+      End If
+    End Using
   End Sub
 
   Private Sub ShowGeneralDetails()
@@ -271,11 +272,12 @@ Public Class FrmTdmToVoipProjectMain : Inherits FrmGenericEditMain
   ''' changes nothing.
   ''' </summary>
   Private Sub MaskCheckedNumbers()
-    Dim frm As New FrmTdmToVoipProjectNumberMask
-    If (frm.ShowDialog() = DialogResult.OK) Then
-      Dim myForm = CType(m_frmDetails, FrmTdmToVoipProjectDetails)
-      myForm.SetNewNumberMaskOnChecked(frm.FrontDigits(), frm.BackDigits)
-    End If
+    Using frm As New FrmTdmToVoipProjectNumberMask
+      If (frm.ShowDialog() = DialogResult.OK) Then
+        Dim myForm = CType(m_frmDetails, FrmTdmToVoipProjectDetails)
+        myForm.SetNewNumberMaskOnChecked(frm.FrontDigits(), frm.BackDigits)
+      End If
+    End Using
 
   End Sub
 
