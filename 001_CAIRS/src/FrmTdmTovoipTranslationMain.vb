@@ -79,7 +79,7 @@ Public Class FrmTdmToVoipTranslationMain
 
     Friend Overrides Function SaveAll(closeAfterSave As Boolean) As Boolean
 
-        MyBase.SaveAll(closeAfterSave)
+        Return MyBase.SaveAll(closeAfterSave)
 
     End Function
 End Class
