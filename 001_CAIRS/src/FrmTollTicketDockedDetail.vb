@@ -766,7 +766,7 @@ Public Class FrmTollTicketDockedDetail
         m_treeConferenceAssigned.PrimaryBand.AllowAddNewOption = AllowAddNew.No
         m_treeConferenceAssigned.PrimaryBand.BandCaptionVisible = Infragistics.Win.DefaultableBoolean.True
         m_treeConferenceAssigned.PrimaryBand.BandCaption = "Participants who will participate in the conference call"
-        m_treeConferenceAssigned.PrimaryBand.Grid.StyleLibraryName = "Office2007"
+        m_treeConferenceAssigned.PrimaryBand.Grid.StyleSetName = "Office2007"
         m_treeConferenceAssigned.LoadDataAsync(ConferenceDetail.GUID)
     End Sub
 
