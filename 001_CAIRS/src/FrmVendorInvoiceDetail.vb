@@ -470,6 +470,8 @@ Public Class FrmVendorInvoiceDetail
 
         If ShowMessageIfBusy(onRollback:=True) Then Exit Sub
 
+        IsBusy = True
+
         Dim rollbackFile As VendorMediaUICode.RollbackFile = New VendorMediaUICode.RollbackFile
 
         'add handler for completions
