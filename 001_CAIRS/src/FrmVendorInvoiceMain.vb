@@ -372,6 +372,10 @@ Public Class FrmVendorInvoiceMain
             m_frmCallDetail.LoadListAsync(Me.GuidFieldValue)
         End If
 
+        If Not m_frmCallChargeDetail Is Nothing Then
+            m_frmCallChargeDetail.LoadListAsync(Me.GuidFieldValue)
+        End If
+
         If Not m_frmEquipServiceDetail Is Nothing Then
             m_frmEquipServiceDetail.LoadListAsync(Me.GuidFieldValue)
         End If
