@@ -554,10 +554,10 @@ Public Class FrmVendorMediaGroupListDetail
         ' The progress object is the default result. Cancellation replaces it with an exception,
         ' and so does any error caught in bgProcess_DoWork.
         e.Result = progress
-        ' With no bytes to send, no upload happens, and only the follow-up server step and the
-        ' refresh are run.
+        ' With no bytes to send, no upload happens; the follow-up server step and the refresh
+        ' are left to bgProcess_RunWorkerCompleted.
         If progress.TotalBytes = 0 Then
-            Me.ImportFiles_IfDoesExist()
+            Exit Sub
         Else
 
             progress.UpdateStatusText()
@@ -644,7 +644,7 @@ Public Class FrmVendorMediaGroupListDetail
         Dim rowCount As Integer = 0
         Dim rowNumber As Integer = 0
 
-        Dim file2 As New System.IO.StreamReader(file.FullPathAndName)
+        Using file2 As New System.IO.StreamReader(file.FullPathAndName)
         Dim lineOfInputData As String
 
         ' These per-file counters are reset for each file, while ValueInBytes keeps adding across
@@ -689,12 +689,13 @@ Public Class FrmVendorMediaGroupListDetail
         If rowCount > 0 Then
             Me.ImportFiles_DoImport_UploadRawDataRows_TransferToServer(dRawTable)
             Me.ImportFiles_DoImport_UploadRawDataRows_UpdateProgress(myProgress)
-            ' Sets the last step to the bytes left after TotalBytesSent, using the file's
-            ' SizeInBytes; for example, a 10,000-byte file with 9,700 counted gives a last step of
-            ' 300.
-            myProgress.LastPacketSize = file.SizeInBytes - myProgress.TotalBytesSent
+            ' Adds to the last step the bytes left after TotalBytesSent, using the file's
+            ' SizeInBytes; for example, a 10,000-byte file with 9,700 counted adds 300 to the
+            ' last batch's count.
+            myProgress.LastPacketSize += file.SizeInBytes - myProgress.TotalBytesSent
             Me.ImportFiles_DoImport_UploadRawDataRows_UpdateProgress(myProgress)
         End If
+        End Using
         ' Returns the total number of lines read, not the size of the last batch.
         Return rowNumber
     End Function
