@@ -49,6 +49,7 @@ Public Class FrmVendorMediaGroupListMenu
         list.TransparentColor = Color.Transparent
         list.Images.Add("add", My.Resources.Images.MediaImport_16)
         list.Images.Add("delete", My.Resources.Images.MediaImport_16)
+        list.Images.Add("select", My.Resources.Images.MediaImport_16)
         helper.ImageList = list
         helper.ActionItems.Delete.ImageIndex = 1
         helper.ActionItems.InsertBegin.ImageIndex = 0
