@@ -195,7 +195,11 @@ Public Class FrmVendorMediaImportDetail
 
     Private Sub UltraGrid_SelectionDrag(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         Dim dropHelper As New DropTreeHelper()
-        dropHelper.TreeController = Me.m_treeTemplates
+        If sender Is Me.grdProjectFiles.uGrid Then
+            dropHelper.TreeController = Me.m_treeFiles
+        Else
+            dropHelper.TreeController = Me.m_treeTemplates
+        End If
         dropHelper.UltraGrid_SelectionDrag(sender, e)
     End Sub
 
@@ -303,7 +307,7 @@ Public Class FrmVendorMediaImportDetail
     End Function
 
     Private Sub DoDropFiles_UpdateExistingFile(ByVal helper As DropTreeHelper, ByVal rowToUpdate As UniqueRowManager)
-        helper.UpdateRowParentKeyValueFromDropTargetRow(rowToUpdate, Me.SchGroup.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaImportPrimaryKey), Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportProjectFilePrimaryKey))
+        helper.UpdateRowParentKeyValueFromDropTargetRow(rowToUpdate, Me.SchGroup.Fn(Schema.VendorMediaImportProjectGroup.Fields.VendorMediaImportPrimaryKey), Me.SchFiles.Fn(Schema.VendorMediaImportProjectFile.Fields.VendorMediaImportProjectFileGroupGUID))
     End Sub
 
     Private Sub DoDropFiles_AfterMoveFile(ByVal helper As DropTreeHelper, ByVal parentDragCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection, ByVal parentDropCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection)
@@ -654,7 +658,6 @@ Public Class FrmVendorMediaImportDetail
         'Nothing left to upload.
         If myProgress.TotalBytes = 0 Then
 
-            ImportFiles_IfDoesExist()
             Return
 
         End If
@@ -938,10 +941,11 @@ Public Class FrmVendorMediaImportDetail
                 Me.TransferToServer(dRawTable)
                 Me.UpdateProgress(MyProgress)
             End If
-            ' LastPacketSize becomes the file size minus the characters counted as sent, and the
-            ' next UpdateProgress adds that difference to ValueInBytes. Example: a 100,000-byte
-            ' file whose lines counted 96,000 characters adds 4,000.
-            MyProgress.LastPacketSize = File.SizeInBytes - MyProgress.TotalBytesSent
+            ' LastPacketSize becomes the last batch's size plus the file size minus the characters
+            ' counted as sent, and the next UpdateProgress adds it to ValueInBytes. Example: a
+            ' 100,000-byte file whose lines counted 96,000 characters, with a last batch of 6,000,
+            ' adds 10,000.
+            MyProgress.LastPacketSize = File.SizeInBytes - MyProgress.TotalBytesSent + MyProgress.LastPacketSize
             Me.UpdateProgress(MyProgress)
         End Sub
 
