@@ -119,12 +119,13 @@ Public Class FrmVendorMediaImportRawDataListMain
         'To make sure that import will run for all file including the ones DataGrid is DIRTY
         'We changed the flow of Save All when closeAfterSave = True.
         'When user selected Save and Close for the toolbar
-        If closeAfterSave AndAlso HasChanges() Then
+        If closeAfterSave Then
             ' Grid edits are written first so the reset and the import work on the saved rows.
             m_frmList.SaveData()
             RetryFailedImports(False)
             m_frmList.SaveData()
-            ' Returns without calling the base SaveAll, so its save path is skipped here.
+            ' The base SaveAll is not called, so the form is closed here.
+            Me.Close()
             Return True
         Else
             Return MyBase.SaveAll(closeAfterSave)
