@@ -58,7 +58,7 @@ Public Class FrmWorkFlowMain
     End Sub
 
     Private Function ShowWorkFlowSetup() As Boolean
-        Me.ShowSubForm(m_frmDetails)
+        Me.ShowSubForm(Me.frmDetails)
     End Function
 
     ''' <summary>
