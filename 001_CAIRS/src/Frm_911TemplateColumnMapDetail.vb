@@ -158,7 +158,7 @@ Public Class Frm_911TemplateColumnMapDetail
         dtDrop.Columns.Add("DataVALUE", GetType(String))
 
         ' The first entry is a blank, so a table or source can be deselected from the list.
-        UpdateTableNameDropdown__AddRow(dtDrop, " ")
+        UpdateTableNameDropdown__AddRow(dtDrop, String.Empty, " ")
 
         Return dtDrop
     End Function
@@ -520,7 +520,7 @@ Public Class Frm_911TemplateColumnMapDetail
                         ' A blank CustomSizeName means this format has no length limit. Otherwise
                         ' the limit is read from that column of the same row. For example, a limit
                         ' of 5 turns "Main Street" into "Main " and then "Main".
-                        If fm911.CustomSizeName <> "" Then
+                        If Not fm911 Is Nothing AndAlso fm911.CustomSizeName <> "" Then
                             Dim lngCustom_Value_Length As Integer = CType(e.Cell.Row.Cells(fm911.CustomSizeName).Value, Integer)
 
                             If Len(e.Cell.Row.Cells(StateItems.Template911.Custom_Value).Value) > lngCustom_Value_Length Then
