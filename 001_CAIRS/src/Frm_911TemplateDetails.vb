@@ -25,6 +25,7 @@ Partial Public Class Frm_911TemplateDetails
         e911_NENA_Header_CycleCounter_Size = 6
     End Enum
     Dim WithEvents coreCmd As Create911Interface
+    Private m_RibbonOwner As Frm_911TemplateMain
 
     Public Sub New(ByVal deleteFunction As DeleteRecordDelegate)
         MyBase.New("Interface911.INSERT.BEGIN", _
@@ -172,6 +173,7 @@ Partial Public Class Frm_911TemplateDetails
         ' The ribbon stays locked from here until the background command ends. Every early exit
         ' below must unlock it first, or it stays locked.
         main.IsRibbonLocked = True
+        m_RibbonOwner = main
         Dim helper As New Unique.Framework.SystemSetting.Data.Interface911.Interface911FieldHelper(Me.amcDetails.DisplayData)
         If (helper.SetCurrentRowToFirstRow = False) Then
             main.IsRibbonLocked = False
@@ -234,17 +236,19 @@ Partial Public Class Frm_911TemplateDetails
     End Sub
 
     ''' <summary>
-    ''' The ribbon is unlocked whether generation succeeded or failed, but only while this form is
-    ''' alive. The parent's callback and the success message run only when the command's model state
+    ''' The ribbon is unlocked whether generation succeeded or failed, even if this form has been
+    ''' closed. The parent's callback and the success message run only when the command's model state
     ''' holds no exception.
     ''' </summary>
     Private Sub AfterInterfaceCreated(sender As Object, e As Events.TransferEventArgs) Handles coreCmd.AsyncCommandEnded
         If (Not Me.IsDisposed) Then
             If (e.TransferCommand.ModelState.Exception Is Nothing) Then
                 CType(Me.MdiParent, Frm_911TemplateMain).DoCallBack()
-                DisplayMessage.ShowMessage(Me, "911 Interface successfully generated.", "Completed Succesfully", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Warning, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
+                DisplayMessage.ShowMessage(Me, "911 Interface successfully generated.", "Completed Succesfully", Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Information, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxButtons.OK)
             End If
-            CType(Me.MdiParent, Frm_911TemplateMain).IsRibbonLocked = False
+        End If
+        If (m_RibbonOwner IsNot Nothing) Then
+            m_RibbonOwner.IsRibbonLocked = False
         End If
     End Sub
 
