@@ -227,6 +227,7 @@ Public Class Frm_911TemplateMain
     Private m_LastFormatType As Unique.DTO.Table.Template911.Format911
     Private m_lastInputSource As Unique.DTO.Table.Template911.InputDataSource
     Private m_lastStandardOnly As Boolean
+    Private m_lastTemplate As Guid
 
     Private Function GetFormat911() As Unique.DTO.Table.Template911.Format911
         Return CType(m_frm911InterfaceTemplate.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString(), True, False, False), Unique.DTO.Table.Template911.Format911)
@@ -271,15 +272,17 @@ Public Class Frm_911TemplateMain
         End If
 
         Dim l_changed As Boolean
-        ' The cached form is reused only while format, input source and standard-only all match
+        Dim l_template As Guid = GuidFieldValue()
+        ' The cached form is reused only while record, format, input source and standard-only all match
         ' the values it was loaded with.
-        If m_LastFormatType = l_format911 AndAlso m_lastInputSource = l_inputSource AndAlso m_lastStandardOnly = l_standardOnly Then
+        If m_LastFormatType = l_format911 AndAlso m_lastInputSource = l_inputSource AndAlso m_lastStandardOnly = l_standardOnly AndAlso m_lastTemplate = l_template Then
             l_changed = False
         Else
             l_changed = True
             m_LastFormatType = l_format911
             m_lastInputSource = l_inputSource
             m_lastStandardOnly = l_standardOnly
+            m_lastTemplate = l_template
         End If
 
         'reinit form if format changed
@@ -302,8 +305,7 @@ Public Class Frm_911TemplateMain
     Friend Overrides Function SaveAll(ByVal closeAfterSave As Boolean) As Boolean
         ' A new template saved with no format yet reads as the enum's zero value (the save's check then asks for it).
         Dim format911 As Unique.DTO.Table.Template911.Format911 = CType(ConvHelper.TryByte(m_frm911InterfaceTemplate.amcDetails.CurrentFieldValue(Unique.CAIRS.Common.Schema.Interface911.Fields.Format_911.ToString(), True, False, False), 0), Unique.DTO.Table.Template911.Format911)
-        ' The column mapping below is saved under the format now in the details form.
-        m_LastFormatType = format911
+        ' The column mapping below is saved under the format it was loaded with.
 
         ' Checked before anything is saved, while the details and column-map forms still hold the
         ' edits.
@@ -317,7 +319,7 @@ Public Class Frm_911TemplateMain
         End If
 
         ' Mapping is saved only if the mapping screen was opened at some point.
-        If m_frmColMap IsNot Nothing Then
+        If result AndAlso m_frmColMap IsNot Nothing Then
             m_frmColMap.Save_ColumnMapping(Me.m_LastFormatType)
         End If
 
@@ -327,7 +329,7 @@ Public Class Frm_911TemplateMain
             End If
         End If
 
-        If closeAfterSave Then
+        If closeAfterSave AndAlso result Then
             Me.Close()
         End If
 
