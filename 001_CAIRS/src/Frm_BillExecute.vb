@@ -64,10 +64,10 @@ Public Class Frm_BillExecute
 
     Private m_modelNewBill As ModelState
     Private Sub cmdRunAttended_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRunAttended.Click
-        ' This closes the modal dialog with OK once the handler returns.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
-
-        Call TransferControl(m_modelNewBill, Me, True)
+        ' On success this closes the modal dialog with OK once the handler returns.
+        If TransferControl(m_modelNewBill, Me, True) Then
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+        End If
 
     End Sub
 End Class
