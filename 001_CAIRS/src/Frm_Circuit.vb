@@ -46,13 +46,15 @@ Public Class Frm_Circuit
 
     'ImageList
     Dim oImageList As New System.Windows.Forms.ImageList
-    ' Keep this insertion order. Positions add=0, delete=1, select=2 and CircuitType=3 match the
-    ' numbers passed to InsertBegin, Delete, SelectRecord and the circuit type group below.
+    ' Keep this insertion order. Positions add=0, delete=1, select=2, CircuitType=3 and
+    ' CircuitNameTemplate=4 match the numbers passed to InsertBegin, Delete, SelectRecord and the
+    ' circuit type and name template groups below.
     oImageList.TransparentColor = Color.Transparent
     oImageList.Images.Add("add", My.Resources.Images.Circuit_16)
     oImageList.Images.Add("delete", My.Resources.Images.Circuit_16)
     oImageList.Images.Add("select", My.Resources.Images.Circuit_16)
     oImageList.Images.Add("CircuitType", My.Resources.Images.Circuit_configuration_16)
+    oImageList.Images.Add("CircuitNameTemplate", My.Resources.Images.Circuit_information_16)
     oSettings.ImageList = oImageList
 
     'ActionItem
