@@ -462,7 +462,13 @@ Public Class Frm_ImportAssociationDetails
             ' replacement above lets " WHERE " be found across line breaks. Example: "SELECT a
             ' FROM t WHERE x=1" becomes "SELECT a FROM t WHERE (1=0) AND x=1".
             If oSourceSQL.ToUpper.IndexOf(" WHERE ") = -1 Then
-                oSourceSQL &= " WHERE 1=0"
+                Dim iClause As Integer = oSourceSQL.ToUpper.IndexOf(" GROUP BY ")
+                If iClause = -1 Then iClause = oSourceSQL.ToUpper.IndexOf(" ORDER BY ")
+                If iClause = -1 Then
+                    oSourceSQL &= " WHERE 1=0"
+                Else
+                    oSourceSQL = oSourceSQL.Insert(iClause, " WHERE 1=0")
+                End If
             Else
                 oSourceSQL = oSourceSQL.Insert(oSourceSQL.ToUpper.IndexOf(" WHERE ") + " WHERE ".Length, "(1=0) AND ")
             End If
