@@ -103,6 +103,7 @@ Partial Public Class Frm_ImportConversion
 
         'Remove the dependency lookup cache entry when this is its last hit.
         nIdx = CInt(hstColumnInfo(DEPENDENCY_LOOKUP_HITCOUNT)) - 1
+        hstColumnInfo(DEPENDENCY_LOOKUP_HITCOUNT) = nIdx
         If nIdx = 0 Then
             hstLookupColumnCache.Remove(FilterHashTableKey)
             GC.Collect()
