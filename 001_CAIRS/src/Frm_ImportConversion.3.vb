@@ -265,7 +265,11 @@ Partial Public Class Frm_ImportConversion
                 End If
                 strDependencyTextInfo &= "," & StringManip.FormatVariableNameForDisplay(strFieldText)
             Next strField
-            strDependencyTextInfo = strDependencyTextInfo.Substring(1)
+            If String.IsNullOrEmpty(strDependencyTextInfo) Then
+                strDependencyTextInfo = ""
+            Else
+                strDependencyTextInfo = strDependencyTextInfo.Substring(1)
+            End If
 
             m_hstDepTxtInfo.Add(col, strDependencyTextInfo)
         End If
@@ -370,25 +374,28 @@ Partial Public Class Frm_ImportConversion
     End Sub
 
     Private Sub ugrProjectedData_AfterCellUpdate(ByVal sender As Object, ByVal e As CellEventArgs) Handles ugrProjectedData.AfterCellUpdate
-        ' Grid row and column indexes are used directly as DataTable indexes. An emptied cell
-        ' becomes DBNull where allowed, and otherwise the edit is cancelled.
-        If m_dtConversion.Rows(e.Cell.Row.Index)(e.Cell.Column.Index) IsNot GetType(DBNull) AndAlso m_dtConversion.Rows(e.Cell.Row.Index)(e.Cell.Column.Index).ToString = "" Then
+        ' The grid row's bound DataRow is used, and the grid column index is used directly as
+        ' the DataTable column index. An emptied cell becomes DBNull where allowed, and
+        ' otherwise the edit is cancelled.
+        Dim drCell As DataRow = CType(e.Cell.Row.ListObject, DataRowView).Row
+        If drCell(e.Cell.Column.Index) IsNot GetType(DBNull) AndAlso drCell(e.Cell.Column.Index).ToString = "" Then
             If m_dtConversion.Columns(e.Cell.Column.Index).AllowDBNull Then
-                m_dtConversion.Rows(e.Cell.Row.Index)(e.Cell.Column.Index) = DBNull.Value
+                drCell(e.Cell.Column.Index) = DBNull.Value
             Else
                 DisplayMessage.ShowMessage(Me, m_dtConversion.Columns(e.Cell.Column.Index).Caption & " cannot be empty", "Required Field", ExceptionMessageBoxSymbol.Exclamation, ExceptionMessageBoxButtons.OK)
-                m_dtConversion.Rows(e.Cell.Row.Index).CancelEdit()
+                drCell.CancelEdit()
             End If
         End If
     End Sub
 
     Private Sub ugrFailed_AfterCellUpdate(ByVal sender As Object, ByVal e As CellEventArgs) Handles ugrFailed.AfterCellUpdate
-        If m_dtFailedConversion.Rows(e.Cell.Row.Index)(e.Cell.Column.Index) IsNot GetType(DBNull) AndAlso m_dtFailedConversion.Rows(e.Cell.Row.Index)(e.Cell.Column.Index).ToString = "" Then
+        Dim drCell As DataRow = CType(e.Cell.Row.ListObject, DataRowView).Row
+        If drCell(e.Cell.Column.Index) IsNot GetType(DBNull) AndAlso drCell(e.Cell.Column.Index).ToString = "" Then
             If m_dtFailedConversion.Columns(e.Cell.Column.Index).AllowDBNull Then
-                m_dtFailedConversion.Rows(e.Cell.Row.Index)(e.Cell.Column.Index) = DBNull.Value
+                drCell(e.Cell.Column.Index) = DBNull.Value
             Else
                 DisplayMessage.ShowMessage(Me, m_dtFailedConversion.Columns(e.Cell.Column.Index).Caption & " cannot be empty", "Required Field", ExceptionMessageBoxSymbol.Exclamation, ExceptionMessageBoxButtons.OK)
-                m_dtFailedConversion.Rows(e.Cell.Row.Index).CancelEdit()
+                drCell.CancelEdit()
             End If
         End If
     End Sub
@@ -430,8 +437,11 @@ Partial Public Class Frm_ImportConversion
         Dim dbHelper As New ClientDB.ClientDBHelper(strConnection)
         dbHelper.OpenConnection()
         Dim dtSource As New DataTable
-        dbHelper.Fill(strQuery, dtSource)
-        dbHelper.CloseConnection()
+        Try
+            dbHelper.Fill(strQuery, dtSource)
+        Finally
+            dbHelper.CloseConnection()
+        End Try
 
         ' The raw query result is reshaped per action before it is mapped.
         Return CustomDataTransform(dtSource, strAction)
