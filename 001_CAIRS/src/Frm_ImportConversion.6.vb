@@ -17,6 +17,9 @@ Partial Public Class Frm_ImportConversion
 
     ' This is the limit for the number of records to be sent to SavePages at one time
 
+    ' Organization rows already saved or recorded as failed in the current import
+    Private m_orgProcessedRows As New List(Of DataRow)
+
 #End Region
 
 #Region "Import Handlers"
@@ -46,7 +49,7 @@ Partial Public Class Frm_ImportConversion
         If selectedRowIndex < 0 Then Exit Sub
 
         For i As Integer = m_dtConversion.Rows.Count - 1 To 0 Step -1
-            If bgwImport.CancellationPending OrElse Me Is Nothing OrElse Me.IsDisposed Then Exit Sub 'Do not return in finally block
+            If bgwImport.CancellationPending OrElse Me Is Nothing OrElse Me.IsDisposed Then Exit For 'Do not return in finally block
 
             CheckPause()
 
@@ -177,6 +180,7 @@ Partial Public Class Frm_ImportConversion
         ' The view holds only selected rows, sorted by ParentID, so FindRows(ID) returns the
         ' direct children of a row.
         dvOrg = New DataView(m_dtConversion, "Select=TRUE", ImportHelper.Constants.Organization.ParentID.ToString, DataViewRowState.CurrentRows)
+        m_orgProcessedRows = New List(Of DataRow)
 
         ' String keys then compare case-sensitively, so IDs that differ only in case are not
         ' matched as parent and child.
@@ -195,7 +199,7 @@ Partial Public Class Frm_ImportConversion
         Next
 
         For Each dr As DataRow In m_dtConversion.Rows
-            If bgwImport.CancellationPending OrElse Me Is Nothing OrElse Me.IsDisposed Then Exit Sub 'Do not return in finally block
+            If bgwImport.CancellationPending OrElse Me Is Nothing OrElse Me.IsDisposed Then Exit For 'Do not return in finally block
 
             CheckPause()
 
@@ -213,7 +217,7 @@ Partial Public Class Frm_ImportConversion
         Next
 
         For i As Integer = m_dtConversion.Rows.Count - 1 To 0 Step -1
-            If CType(m_dtConversion.Rows(i)(COLUMN_SELECT), Boolean) = True Then
+            If m_orgProcessedRows.Contains(m_dtConversion.Rows(i)) Then
                 m_dtConversion.Rows.RemoveAt(i)
             End If
         Next
@@ -224,16 +228,18 @@ Partial Public Class Frm_ImportConversion
         If bgwImport.CancellationPending OrElse Me Is Nothing OrElse Me.IsDisposed Then Exit Sub 'Do not return in finally block
 
         CheckPause()
+        If m_orgProcessedRows.Contains(drRoot) Then Exit Sub
 
         ' False means an ancestor failed. This row and all its descendants are recorded as failed
         ' without being sent, and all of them name the same ancestor.
         If processChildRows = False Then
+            m_orgProcessedRows.Add(drRoot)
             '"Failed" status of a child record is "because the parent record is not saved"
             drRoot(COLUMN_IMPORT_STATUS) = "Failed because """ & failedOrganization & """ was not saved successfully"
             drRoot(COLUMN_SELECT) = False
             m_dtFailedConversion.Rows.Add(drRoot.ItemArray)
-            ' Select is restored to True so the final loop in ImportHandler_Organization removes
-            ' this row from the conversion grid; the copy already placed in the failed table keeps
+            ' Select is restored to True; the final loop in ImportHandler_Organization removes
+            ' this row from the conversion grid as processed; the copy already placed in the failed table keeps
             ' Select = False.
             drRoot(COLUMN_SELECT) = True
             Dim drArray As DataRowView() = dvOrg.FindRows(drRoot(ImportHelper.Constants.Organization.ID.ToString))
@@ -245,6 +251,7 @@ Partial Public Class Frm_ImportConversion
             End While
         Else
             If CType(drRoot(COLUMN_SELECT), Boolean) = False Then Exit Sub
+            m_orgProcessedRows.Add(drRoot)
 
             Dim modelStateDataSet As DataSet = CType(CType(MdiParent, Frm_ImportMain).InsertBeginModelState.HashTable("DataSet"), DataSet).Copy()
             ' Build DataRow from DataTable output from EDIT
@@ -310,7 +317,7 @@ Partial Public Class Frm_ImportConversion
                 drRoot(COLUMN_SELECT) = False
                 m_dtFailedConversion.Rows.Add(drRoot.ItemArray)
                 ' Same as the skipped-child path: the failed copy is unselected, and the original
-                ' goes back to True so it is removed from the conversion grid afterwards.
+                ' goes back to True and is removed from the conversion grid afterwards.
                 drRoot(COLUMN_SELECT) = True
             End Try
 
@@ -380,6 +387,10 @@ Partial Public Class Frm_ImportConversion
 
 #Region "BackgroundWorker"
     Private Sub PopUpException(ByVal ex As Exception)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Exception)(AddressOf PopUpException), ex)
+            Exit Sub
+        End If
         If ex IsNot Nothing AndAlso Me.chkPopupError.Checked Then
             Dim ds As DialogResult
             DisplayMessage.ShowErrorForm(Nothing, ex, ExceptionMessageBoxSymbol.Error, "")
