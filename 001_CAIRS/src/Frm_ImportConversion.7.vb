@@ -408,6 +408,10 @@ Partial Public Class Frm_ImportConversion
                 ' CancelAsync only sets a flag. The sleep blocks the UI thread for a fixed time so
                 ' the worker can notice it; it does not wait for the worker to finish.
                 bgwBuildConversion.CancelAsync()
+                m_isPause = False
+                btnPauseResume.Text = "Pause"
+                RemoveGridSource()
+                ReleasePause()
                 System.Threading.Thread.Sleep(1000)
             Else
                 Return False
@@ -416,6 +420,10 @@ Partial Public Class Frm_ImportConversion
         ElseIf bgwImport.IsBusy Then
             If p_suppressPrompt OrElse DisplayMessage.Show("Are you sure you want to cancel", "Confirm cancellation", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                 bgwImport.CancelAsync()
+                m_isPause = False
+                btnPauseResume.Text = "Pause"
+                RemoveGridSource()
+                ReleasePause()
                 System.Threading.Thread.Sleep(3000)
 
             Else
@@ -454,7 +462,9 @@ Partial Public Class Frm_ImportConversion
     Public Sub CheckPause()
         If m_isPause Then
             SyncLock m_bgwPauseLock
-                Monitor.Wait(m_bgwPauseLock)
+                While m_isPause
+                    Monitor.Wait(m_bgwPauseLock)
+                End While
             End SyncLock
 
         End If
