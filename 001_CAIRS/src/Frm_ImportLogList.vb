@@ -42,7 +42,7 @@ Public Partial Class Frm_ImportLogList
 
         ' These keys must match the cases in DoAction_ManageCustomActionKey.
         SetAction("ImportLog.DELETE.DeleteAll", True, m_Settings.ImageList.Images.IndexOfKey("delete_all"), "Delete all")
-        SetAction("ImportLog.DELETE.Undo", True, m_Settings.ImageList.Images.IndexOfKey("delete_all"), "Undo Import")
+        SetAction("ImportLog.DELETE.Undo", True, m_Settings.ImageList.Images.IndexOfKey("undo"), "Undo Import")
 
     End Sub
 
