@@ -152,6 +152,11 @@ Public Class Frm_ImportMain
         ' resetting the previous key.
         If m_prevActionKeyForAssociationScreen <> importActionKey Then
 
+            If ImportActions.ActionProperty(importActionKey) Is Nothing Then
+                DisplayMessage.ShowMessage(Me, "Invalid Action", "Invalid Action")
+                Exit Sub
+            End If
+
             m_prevActionKeyForAssociationScreen = importActionKey
             m_frmImportAssociationDetails = New Frm_ImportAssociationDetails(ImportActions.ActionProperty(importActionKey).InsertBeginActionKey, m_deleteFunction)
             m_frmImportAssociationDetails.FormDisplayOption = Me.FormDisplayOption
@@ -244,7 +249,7 @@ Public Class Frm_ImportMain
         If Not (TypeOf (activeForm) Is Frm_ImportAssociationDetails) AndAlso Not m_frmImportAssociationDetails Is Nothing Then
             m_frmImportAssociationDetails.LoadDetails(Me.GuidFieldValue, True)
 
-            If ((TypeOf (activeForm) Is Frm_ImportConversion) OrElse (TypeOf (activeForm) Is Frm_ImportConversion)) Then
+            If ((TypeOf (activeForm) Is Frm_ImportConversion) OrElse (TypeOf (activeForm) Is Frm_ImportSourceDataDetails)) Then
                 activeForm.LoadDetails(Me.GuidFieldValue)
             End If
             activeForm.Show()
