@@ -42,11 +42,13 @@ Public Class Frm_ImportSourceDataDetails
             ' query.
             Dim startTime As DateTime = DateTime.Now
 
-            objClientDB.Fill(m_strQuery, dtSource)
-            UltraGrid1.DataSource = dtSource
-            Refresh()
-
-            objClientDB.CloseConnection()
+            Try
+                objClientDB.Fill(m_strQuery, dtSource)
+                UltraGrid1.DataSource = dtSource
+                Refresh()
+            Finally
+                objClientDB.CloseConnection()
+            End Try
             Me.ToolStripStatusLabel1.Text = "Query time: " & (DateTime.Now - startTime).ToString & _
             "    Total: " & dtSource.Columns.Count & " columns.   " & dtSource.Rows.Count & " records."
 
