@@ -53,9 +53,10 @@ Public Class Frm_PhoneNumDetail
             m_ModelState.HashTable.Add("Site_GUID", m_MainSiteGUID)
 
             Try
-                WinController.TransferControl(m_ModelState)
+                If Not WinController.TransferControl(m_ModelState) Then Return
             Catch ex As Exception
                 DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
+                Return
             End Try
             ' The controller returns its result under the "DataSet" key, and the rows are in table
             ' 0.
@@ -98,9 +99,10 @@ Public Class Frm_PhoneNumDetail
             m_ModelState.HashTable.Add("Building_GUID", buildingGz)
 
             Try
-                WinController.TransferControl(m_ModelState)
+                If Not WinController.TransferControl(m_ModelState) Then Return
             Catch ex As Exception
                 DisplayMessage.ShowErrorForm(Me, ex, ExceptionMessageBoxSymbol.Error, "")
+                Return
             End Try
             myDataset = CType(m_ModelState.HashTable("DataSet"), DataSet)
             myTable = myDataset.Tables(0)
@@ -159,7 +161,7 @@ Public Class Frm_PhoneNumDetail
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim numGuid As Guid = New Guid(phoneNumComboEditor.SelectedItem.DataValue.ToString)
-        Dim numString As String = phoneNumComboEditor.SelectedText
+        Dim numString As String = phoneNumComboEditor.Text
         ' The caller receives the GUID and text before the form closes.
         closeCallBack(numGuid, numString)
         Me.Close()
