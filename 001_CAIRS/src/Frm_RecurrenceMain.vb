@@ -394,6 +394,11 @@ Public Class Frm_RecurrenceMain
         Me.Close()
     End Sub
 
+    Private Function IsWholeNumber(ByVal text As String) As Boolean
+        Dim parsed As Integer
+        Return Integer.TryParse(text, parsed)
+    End Function
+
     ''' <summary>
     ''' The Daily and Weekly panels share one location and the other two overlap them. Exactly one
     ''' panel must be visible at a time, so each handler sets all four.
@@ -469,9 +474,9 @@ Public Class Frm_RecurrenceMain
 
         'CONDITION 6: MAKE SURE THAT THE RECURRENCE OCCURRENCES IS GREATER THAN ZERO IF ENTERED
         If RadioButton6.Checked = True Then
-            ' IsNumeric screens out non-numeric text so it is reported rather than passed to
-            ' Convert.ToInt32. The count must be at least 1.
-            If IsNumeric(TextBox1.Text.ToString) Then
+            ' IsWholeNumber screens out text that is not a whole number in Integer range so it is
+            ' reported rather than passed to Convert.ToInt32. The count must be at least 1.
+            If IsWholeNumber(TextBox1.Text.ToString) Then
                 If Convert.ToInt32(TextBox1.Text.ToString) <= 0 Then
                     DisplayMessage.Show("Please Enter a Valid Number greater than zero in the Occurences Field!")
                     Exit Sub
@@ -497,7 +502,7 @@ Public Class Frm_RecurrenceMain
 
             If frm_daily.RadioButton1.Checked = True Then
 
-                If IsNumeric(frm_daily.TextBox1.Text.ToString) Then
+                If IsWholeNumber(frm_daily.TextBox1.Text.ToString) Then
 
                     If Convert.ToInt32(frm_daily.TextBox1.Text.ToString) <= 0 Then
                         DisplayMessage.Show("Please Enter a Valid Number greater than zero in the Every day(s) Field!")
@@ -517,7 +522,7 @@ Public Class Frm_RecurrenceMain
 
             ' The week interval must be numeric and at least 1. At least one weekday box must also
             ' be ticked.
-            If IsNumeric(frm_Weekly.TextBox1.Text.ToString) Then
+            If IsWholeNumber(frm_Weekly.TextBox1.Text.ToString) Then
 
                 If Convert.ToInt32(frm_Weekly.TextBox1.Text.ToString) <= 0 Then
                     DisplayMessage.Show("Please Enter a Valid Number greater than zero in the Every week(s) Field!")
@@ -550,7 +555,7 @@ Public Class Frm_RecurrenceMain
 
             If frm_Monthly.RadioButton1.Checked = True Then
 
-                If IsNumeric(frm_Monthly.TextBox1.Text.ToString) Then
+                If IsWholeNumber(frm_Monthly.TextBox1.Text.ToString) Then
 
                     ' The day of month must be 1 to 31. Zero, negative numbers and anything from
                     ' 32 up are refused.
@@ -578,7 +583,7 @@ Public Class Frm_RecurrenceMain
                 End If
 
                 ' The month interval for the day-of-month option must be at least 1.
-                If IsNumeric(frm_Monthly.TextBox2.Text.ToString) Then
+                If IsWholeNumber(frm_Monthly.TextBox2.Text.ToString) Then
 
                     If Convert.ToInt32(frm_Monthly.TextBox2.Text.ToString) <= 0 Then
                         DisplayMessage.Show("Please Enter a Valid Number greater than zero in the 'Months(s)' Field!")
@@ -606,7 +611,7 @@ Public Class Frm_RecurrenceMain
 
                 ' TextBox3 is the month interval for the nth-weekday option and must be at least
                 ' 1.
-                If IsNumeric(frm_Monthly.TextBox3.Text.ToString) Then
+                If IsWholeNumber(frm_Monthly.TextBox3.Text.ToString) Then
 
                     If Convert.ToInt32(frm_Monthly.TextBox3.Text.ToString) <= 0 Then
                         DisplayMessage.Show("Please Enter a Valid Number greater than zero in the 'Months(s)' Field!")
@@ -641,7 +646,7 @@ Public Class Frm_RecurrenceMain
                     Exit Sub
                 End If
 
-                If IsNumeric(frm_Yearly.TextBox1.Text.ToString) Then 'CHECK THE DAY AGAINST THE SELECTED MONTH
+                If IsWholeNumber(frm_Yearly.TextBox1.Text.ToString) Then 'CHECK THE DAY AGAINST THE SELECTED MONTH
 
                     Dim selected_Month As String = frm_Yearly.ComboBox1.Text.ToString
 
