@@ -96,8 +96,8 @@ Public Class Frm_SelectOptionalWorkCenters
         Dim selectStr As String
         Dim tf As String
         Dim WCName As String
-        ' Checked items are read only once the list's Click handler has set this flag.
-        If HasSelections Then
+        ' Checked items are read when the list was clicked or any item is checked.
+        If HasSelections OrElse WorkCenterCheckList.CheckedItems.Count > 0 Then
             For Each selectStr In WorkCenterCheckList.CheckedItems
                 tf = GetTF(selectStr)
                 WCName = GetWCName(selectStr)
