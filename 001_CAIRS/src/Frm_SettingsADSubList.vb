@@ -157,7 +157,7 @@ Public Class Frm_SettingsADSubList
     ''' </summary>
     Private Function ShowLoginDialog() As System.Windows.Forms.DialogResult
 
-        Dim _frm As New Frm_ADLogin(m_domainName, m_adminName, m_adminPassword)
+        Using _frm As New Frm_ADLogin(m_domainName, m_adminName, m_adminPassword)
         _frm.ShowDialog()
         If _frm.DialogResult = Windows.Forms.DialogResult.Cancel Then
             Return System.Windows.Forms.DialogResult.Cancel
@@ -173,6 +173,7 @@ Public Class Frm_SettingsADSubList
                 Return System.Windows.Forms.DialogResult.OK
             End If
         End If
+        End Using
 
     End Function
     ''' <summary>
