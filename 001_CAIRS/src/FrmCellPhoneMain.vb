@@ -17,6 +17,7 @@ Public Class FrmCellPhoneMain
     Inherits FrmGenericEditMain
 
     Private WithEvents m_ListRelatedOrders As frmListRelatedOrdersAndTroubles
+    Private m_ListRelatedOrdersGuid As Object
 
     ''' <summary>
     ''' Shared, so every instance of this form uses the same CellPhone action object. It is created
@@ -128,11 +129,16 @@ Public Class FrmCellPhoneMain
     End Sub
 
     ''' <summary>
-    ''' The list is created and loaded once, then shown again later without reloading. If loading
+    ''' The list is created and loaded once per record, then shown again later without reloading. If loading
     ''' fails, the list is disposed and the field cleared, so the next click tries again.
     ''' </summary>
     Private Sub ShowRelatedTandO()
+        If Me.m_ListRelatedOrders IsNot Nothing AndAlso Not Object.Equals(Me.m_ListRelatedOrdersGuid, Me.m_frmDetails.GuidFieldValue) Then
+            Me.m_ListRelatedOrders.Dispose()
+            Me.m_ListRelatedOrders = Nothing
+        End If
         If Me.m_ListRelatedOrders Is Nothing Then
+            Me.m_ListRelatedOrdersGuid = Me.m_frmDetails.GuidFieldValue
             Me.m_ListRelatedOrders = New frmListRelatedOrdersAndTroubles(Me.m_frmDetails.GuidFieldValue)
             Me.m_ListRelatedOrders.MdiParent = Me
             If Not Me.m_ListRelatedOrders.LoadData(m_frmDetails.GuidFieldValue) Then
