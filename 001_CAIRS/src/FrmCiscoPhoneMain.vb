@@ -15,6 +15,7 @@ Public Class FrmCiscoPhoneMain
     ''' load, so the next click tries again.
     ''' </summary>
     Private WithEvents m_ListRelatedOrders As frmListRelatedOrdersAndTroubles
+    Private m_ListRelatedOrdersGuid As Object
     ''' <summary>
     ''' Kept only while the selected extension stays the same. ShowActiveCalls rebuilds it when the
     ''' number changes.
@@ -179,10 +180,16 @@ Public Class FrmCiscoPhoneMain
     End Sub
 
     ''' <summary>
-    ''' The list keeps the GUID it was built with. Later clicks reuse it without reloading.
+    ''' The list keeps the GUID it was built with. Later clicks on the same record reuse it without
+    ''' reloading; another record disposes it and builds a new one.
     ''' </summary>
     Private Sub ShowRelatedTandO()
+        If m_ListRelatedOrders IsNot Nothing AndAlso Not Object.Equals(m_ListRelatedOrdersGuid, Me.m_frmDetails.GuidFieldValue) Then
+            m_ListRelatedOrders.Dispose()
+            m_ListRelatedOrders = Nothing
+        End If
         If m_ListRelatedOrders Is Nothing Then
+            m_ListRelatedOrdersGuid = Me.m_frmDetails.GuidFieldValue
             m_ListRelatedOrders = New frmListRelatedOrdersAndTroubles(Me.m_frmDetails.GuidFieldValue)
             m_ListRelatedOrders.MdiParent = Me
             If (Not m_ListRelatedOrders.LoadData(Me.m_frmDetails.GuidFieldValue)) Then
