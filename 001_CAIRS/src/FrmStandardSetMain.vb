@@ -185,6 +185,7 @@ Public Class FrmStandardSetMain
 #Region "Class Support"
 
     Private WithEvents m_ListRelatedOrders As frmListRelatedOrdersAndTroubles
+    Private m_ListRelatedOrdersGuid As Object
     Private m_frmSetDetail As FrmStandardSetDetail
 
     ''' <summary>
@@ -214,13 +215,18 @@ Public Class FrmStandardSetMain
 
 #Region "Open Windows"
     ''' <summary>
-    ''' The related list is created once and cached. Later clicks show the same instance without
-    ''' calling LoadData again.
+    ''' The related list is created once per record and cached. Later clicks on the same record show
+    ''' the same instance without calling LoadData again.
     ''' </summary>
     Private Sub ShowRelatedTandO()
 
+        If m_ListRelatedOrders IsNot Nothing AndAlso Not Object.Equals(m_ListRelatedOrdersGuid, m_frmDetails.GuidFieldValue) Then
+            m_ListRelatedOrders.Dispose()
+            m_ListRelatedOrders = Nothing
+        End If
 
         If m_ListRelatedOrders Is Nothing Then
+            m_ListRelatedOrdersGuid = m_frmDetails.GuidFieldValue
             m_ListRelatedOrders = New frmListRelatedOrdersAndTroubles(m_frmDetails.GuidFieldValue)
             m_ListRelatedOrders.MdiParent = Me
 
