@@ -319,7 +319,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
 
         Dim file As FileInfo = New FileInfo(fileDialog.FileName)
         Dim fileBytes(CInt(file.Length - 1)) As Byte
-        Using fs As FileStream = New FileStream(fileDialog.FileName, FileMode.Open)
+        Using fs As FileStream = New FileStream(fileDialog.FileName, FileMode.Open, FileAccess.Read)
             fs.Read(fileBytes, 0, fileBytes.Length)
         End Using
 
