@@ -14,7 +14,7 @@ Public Class FrmActiveCallsSummaryTreeList
     Private m_OrganizationGUID As Guid
     Private m_ExtensionNumber As String
     Private m_siteGUID As Guid
-    Private m_refreshChildSearchGroup As Action
+    Private m_childSearchGroupItem As Utilities.UniqueModelStateItem
 
 #End Region
 
@@ -94,9 +94,7 @@ Public Class FrmActiveCallsSummaryTreeList
         Dim paramList As New List(Of Utilities.UniqueModelStateItem)
         ' Built at load time, so property values set before LoadList apply to the top rows.
         paramList.Add(New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False))
-        If m_refreshChildSearchGroup IsNot Nothing Then
-            m_refreshChildSearchGroup()
-        End If
+        If m_childSearchGroupItem IsNot Nothing Then m_childSearchGroupItem.ValueInModelState = GetProperSearchGroup()
         paramList.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", Schema.CallRecord.Fields.Call_Type.ToString(), DbType.String, False))
         Return MyBase.LoadList(paramList)
     End Function
@@ -110,15 +108,10 @@ Public Class FrmActiveCallsSummaryTreeList
         ' Passes the parent row's call type so each child band lists only calls of that type.
         childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem("Summary_GroupByField", callTypeGroupField, DbType.String, False))
         childBand.ParentRowSearchColumns.Add(New Utilities.UniqueModelStateItem(callTypeGroupField, callTypeGroupField))
-        ' Built when the controller is created and rebuilt on each LoadList, so the children use the
+        ' Built when the controller is created; LoadList sets its group again, so the children use the
         ' same filters as the top rows.
-        Dim childSearchGroupItem As New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False)
-        childBand.ParentRowSearchColumns.Add(childSearchGroupItem)
-        m_refreshChildSearchGroup = Sub()
-                                        childBand.ParentRowSearchColumns.Remove(childSearchGroupItem)
-                                        childSearchGroupItem = New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False)
-                                        childBand.ParentRowSearchColumns.Add(childSearchGroupItem)
-                                    End Sub
+        m_childSearchGroupItem = New Utilities.UniqueModelStateItem("SearchController_SearchGroup", GetProperSearchGroup(), DbType.Object, False)
+        childBand.ParentRowSearchColumns.Add(m_childSearchGroupItem)
 
         treeController.PrimaryBand.SearchByChildBand = True
     End Sub
