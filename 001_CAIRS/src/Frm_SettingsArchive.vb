@@ -16,6 +16,7 @@ Public Class Frm_SettingsArchive
     Private m_SelectedCallTypeArray As New ArrayList
     Private m_userGUID As Guid
     Private m_NumberOfRecords As Integer = 0
+    Private m_historySaveFailed As Boolean = False
 
 
     Public Structure MappingStr
@@ -101,7 +102,11 @@ Public Class Frm_SettingsArchive
     Private Sub WizardTemplate1_FinishClick() Handles WizardTemplate1.FinishClick
         ' The history entry (status "Processing..") is written before the move, and its GUID goes
         ' to the move as MediaImpPrjGUID.
+        m_historySaveFailed = False
         SaveNewArchiveHistory()
+        If m_historySaveFailed Then
+            Return
+        End If
         SaveArchiveRows()
         Call_Back()
     End Sub
@@ -241,6 +246,11 @@ Public Class Frm_SettingsArchive
             Dim dataTable As DataTable
             Dim table As New Common.Schema.ArchiveHistory
             dataSet = CType(m_msArchive.HashTable("DataSet"), DataSet)
+            If dataSet Is Nothing Then
+                m_historySaveFailed = True
+                DisplayMessage.ShowMessage("The archive history could not be loaded.", MsgBoxStyle.OkOnly, Nothing)
+                Return
+            End If
             dataTable = dataSet.Tables(0)
             With dataTable.Rows(0)
                 .Item(table.Fn(Common.Schema.ArchiveHistory.Fields.User_GUID, False)) = m_msArchive.HashTable("UserGUID").ToString
@@ -259,8 +269,9 @@ Public Class Frm_SettingsArchive
             ms.HashTable.Add("DataSet", dataSet)
 
             Try
-                WinController.TransferControl(ms)
+                If Not WinController.TransferControl(ms) Then m_historySaveFailed = True
             Catch e As Exception
+                m_historySaveFailed = True
                 DisplayMessage.ShowErrorForm(Me, e, ExceptionMessageBoxSymbol.Error, "")
             End Try
         End If
