@@ -43,7 +43,7 @@ Public Class Frm_SettingsArchiveDetail
             ' This key must match the ribbon tool key set in the designer, or the button does
             ' nothing.
             Case "ArchiveDetail.Close"
-                Me.Close()
+                CallBack()
         End Select
     End Sub
 
