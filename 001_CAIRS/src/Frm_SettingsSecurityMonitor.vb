@@ -36,15 +36,15 @@ Public Class Frm_SettingsSecurityMonitor
         m_modState = New Unique.Utilities.ModelState("SecurityMonitor.LIST")
         Try
             SecurityMonitorGrid.InitControl(m_modState)
+
+            'hide GUID column
+            SecurityMonitorGrid.uGrid.DisplayLayout.Bands(0).Columns("User_GUID").Hidden = True
         Catch ex As Exception
-            ' Load errors are shown to the user and not rethrown, so the steps below still run.
+            ' Load errors are shown to the user and not rethrown, so the actions below are still set.
             DisplayMessage.ShowErrorForm(Me, ex)
         End Try
 
         SetDefaultActions()
-
-        'hide GUID column
-        SecurityMonitorGrid.uGrid.DisplayLayout.Bands(0).Columns("User_GUID").Hidden = True
     End Sub
 #End Region
 
@@ -70,6 +70,9 @@ Public Class Frm_SettingsSecurityMonitor
         Else
             Dim ds As DataSet
             ds = DirectCast(SecurityMonitorGrid.UltraGrid.DataSource, DataSet)
+            If ds Is Nothing Then
+                Return True
+            End If
             dt = ds.Tables(0)
         End If
 
