@@ -13,7 +13,7 @@ Public Class Frm_SettingsSegmentMain
 #Region " Windows Form Designer generated code "
 
     Public Sub New(ByVal p_callBack As FrmGenericEditMain.Callback, ByVal displayOption As Long, ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate, ByVal p_WorkOrderInfo As WorkOrderInfo)
-        MyBase.New(p_callBack, New Actions.Segment, GetSettings(displayOption), Nothing)
+        MyBase.New(p_callBack, New Actions.Segment, GetSettings(displayOption), deleteFunction)
 
         InitializeComponent()
 
