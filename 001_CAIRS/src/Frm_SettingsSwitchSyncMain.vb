@@ -297,6 +297,18 @@ Public Class Frm_SettingsSwitchSyncMain
                     ' which also causes a refresh of the form which puts a filter on while you were coming back and you go
                     ' no where with double clicking on the detials view, so just show switch sync log for now.
                     ShowSwitchSyncLog()
+                ' These send a request or change the schedule, so a refresh shows the list again
+                ' or leaves the form as it is rather than running them again.
+                Case CustomKeys.HuntGroupImportAll
+                    ShowHuntGroupOutOfSync()
+                Case CustomKeys.KeyFeatureImportAll
+                    ShowKeyFeatureOutOfSync()
+                Case CustomKeys.PortImportAll
+                    ShowPortOutOfSync()
+                Case CustomKeys.SetDeviceImportAll
+                    ShowSetDeviceOutOfSync()
+                Case CustomKeys.UpdateCurrentConfSets, CustomKeys.SyncSaveSchedule, CustomKeys.SyncDeleteSchedule
+                    ' Nothing to refresh.
                 Case Else
                     ManageCustomActions(m_sender, m_e)
             End Select
@@ -488,7 +500,7 @@ Public Class Frm_SettingsSwitchSyncMain
     ''' </summary>
     Private Sub SendSyncRequests(ByVal syncType As Byte)
 
-        Dim m_frmSwitchSyncRecurrence As New Frm_SwitchSyncRecurrence
+        Using m_frmSwitchSyncRecurrence As New Frm_SwitchSyncRecurrence
         Dim InProgress As Boolean
 
         If DisplayMessage.ShowMessage("Are you sure you want to send a request to the Switch?", MsgBoxStyle.YesNo) = vbYes Then
@@ -575,6 +587,7 @@ Public Class Frm_SettingsSwitchSyncMain
             ' This resets the ribbon whether or not a request was sent.
             EnableImportAllActions()
         End If
+        End Using
 
     End Sub
 
