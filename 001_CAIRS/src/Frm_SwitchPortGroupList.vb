@@ -219,9 +219,10 @@ Public Class Frm_SwitchPortGroupList
             Next
         Catch ex As Exception
 
-            ' On failure the error is shown and False is returned, which the caller reads as "no
-            ' ports under the group".
+            ' On failure the error is shown and True is returned, which the caller reads as
+            ' "ports under the group".
             DisplayMessage.ShowErrorForm(Me, ex, Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+            bHasLENUnderGroup = True
         End Try
         Return bHasLENUnderGroup
     End Function
