@@ -112,9 +112,9 @@ Public Class Frm_SwitchSyncImport
                 Dim tmpSwitchSyncSetMainGuid As Object = m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0)(bs2Table.Fn(bs2Table.Fields.RelatedSwitchSyncSetMainGUID, False))
 
                 Dim setMainGUID As System.Guid
-                ' Nothing becomes an empty Guid. Any other value must already be a Guid, or
-                ' DirectCast throws.
-                If tmpSwitchSyncSetMainGuid Is Nothing Then
+                ' Nothing or DBNull becomes an empty Guid. Any other value must already be a
+                ' Guid, or DirectCast throws.
+                If tmpSwitchSyncSetMainGuid Is Nothing OrElse tmpSwitchSyncSetMainGuid Is System.DBNull.Value Then
                     setMainGUID = New Guid
                 Else
                     setMainGUID = DirectCast(tmpSwitchSyncSetMainGuid, Guid)
@@ -187,12 +187,14 @@ Public Class Frm_SwitchSyncImport
 
                 'Cairs has no record
                 'IR 61336 - New code
-                Dim buttonNumber As Byte = m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0)(bs2Table.Fn(bs2Table.Fields.DN2, False))
+                Dim buttonNumber As Byte
+                If FoundSelectedRecordIndex >= 0 Then buttonNumber = m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0)(bs2Table.Fn(bs2Table.Fields.DN2, False))
 
                 Dim MsgLevl As Byte
 
-                ' The Cairs match lookup runs only for button numbers below 2.
-                If buttonNumber < 2 Then
+                ' The Cairs match lookup runs only for button numbers below 2, and only when the
+                ' switch record is present.
+                If FoundSelectedRecordIndex >= 0 AndAlso buttonNumber < 2 Then
                     Dim directory_main As String = m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0)(bs2Table.Fn(bs2Table.Fields.MainExtenion, False))
                     Dim portNumber As String = m_dsSwitchAndCAIRSData.Tables(FoundSelectedRecordIndex).Rows(0)(bs2Table.Fn(bs2Table.Fields.Position, False))
 
@@ -433,8 +435,8 @@ Public Class Frm_SwitchSyncImport
                 'Added null strings on and comparison values - item 3 of defect 54880
                 Dim BS2Number As String = CairsSetDS.Rows(0)(SyncListView.Fields.SwitchSyncExtension.ToString).ToString
                 Dim BS2Port As String = CairsSetDS.Rows(0)(SyncListView.Fields.SwitchSyncSetPosition.ToString).ToString
-                Dim CairsNumber As String = SWitchSyncSetDS.Rows(0)(bs2Table.Fields.Position.ToString).ToString
-                Dim CairsPort As String = SWitchSyncSetDS.Rows(0)(bs2Table.Fields.MainExtenion.ToString).ToString
+                Dim CairsNumber As String = SWitchSyncSetDS.Rows(0)(bs2Table.Fields.MainExtenion.ToString).ToString
+                Dim CairsPort As String = SWitchSyncSetDS.Rows(0)(bs2Table.Fields.Position.ToString).ToString
 
                 ' When the ports differ this sets "NUMBERS". If the numbers also differ, the next
                 ' check overwrites it with "PORTS|" plus the trimmed number, so PORTS wins. For
@@ -487,7 +489,9 @@ Public Class Frm_SwitchSyncImport
     ''' </summary>
     Private Sub DisposeControls(ByVal lstControls As Control.ControlCollection)
         Dim ctrlCurrent As Control
-        For Each ctrlCurrent In lstControls
+        Dim arrControls(lstControls.Count - 1) As Control
+        lstControls.CopyTo(arrControls, 0)
+        For Each ctrlCurrent In arrControls
             'need this variable to help check for haveing disposed non-existant control
             Dim strName As String = ctrlCurrent.Name
 
@@ -598,9 +602,9 @@ Public Class Frm_SwitchSyncImport
 
                                 Dim tmpCairsSwitchSyncSetExtGUID As Object = CairsSwitchSyncSetDataRow(SyncListView.Fn(Unique.CAIRS.Common.Schema.View.SwitchSyncNSetDeviceList.Fields.SwitchSyncSetDirectoryNumberDetailGUID))
                                 Dim CairsSwitchSyncSetExtGUID As Guid
-                                ' Nothing becomes an empty Guid. Any other value must already be a
-                                ' Guid, or DirectCast throws.
-                                If tmpCairsSwitchSyncSetExtGUID Is Nothing Then
+                                ' Nothing or DBNull becomes an empty Guid. Any other value must
+                                ' already be a Guid, or DirectCast throws.
+                                If tmpCairsSwitchSyncSetExtGUID Is Nothing OrElse tmpCairsSwitchSyncSetExtGUID Is System.DBNull.Value Then
                                     CairsSwitchSyncSetExtGUID = New Guid
                                 Else
                                     CairsSwitchSyncSetExtGUID = DirectCast(tmpCairsSwitchSyncSetExtGUID, Guid)
@@ -616,6 +620,10 @@ Public Class Frm_SwitchSyncImport
 
                                 WinController.TransferControl(ModState, Me, False)
 
+                                If ModState.Exception IsNot Nothing Then
+                                    strErrorMessage = ModState.Exception.Message.ToString
+                                End If
+
                             Else
                                 'IR 61336 - Delete the set and any of its associated ports etc but not the ext. and all its associated lines.
                                 ModState = New Unique.Utilities.ModelState("SwitchSync.UPDATE.DELETESET")
@@ -628,6 +636,10 @@ Public Class Frm_SwitchSyncImport
                                 ModState.HashTable("UpdateSyncLogs") = True
 
                                 WinController.TransferControl(ModState, Me, False)
+
+                                If ModState.Exception IsNot Nothing Then
+                                    strErrorMessage = ModState.Exception.Message.ToString
+                                End If
 
                             End If
 
