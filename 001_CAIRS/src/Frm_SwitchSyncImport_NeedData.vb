@@ -508,7 +508,7 @@ Public Class Frm_SwitchSyncImport_NeedData
     ''' Disposes controls depth-first, children before their parent.
     ''' </summary>
     Private Sub DisposeControls(ByVal lstControls As Control.ControlCollection)
-        For Each ctl As Control In lstControls
+        For Each ctl As Control In New System.Collections.ArrayList(lstControls)
             Dim controlName = ctl.Name
             DisposeControls(ctl.Controls) ' release ActiveX associated with Addin
             If (lstControls.IsReadOnly) Then
@@ -571,7 +571,8 @@ Public Class Frm_SwitchSyncImport_NeedData
                 End If
                 Dim setDeviceTableDtr As DataTable = m_dsSwitchAndCairs.Tables(setDeviceTable.TableName)
                 Dim dtrDataRow As DataRow = setDeviceTableDtr.Rows(0)
-                Dim buttonNumber As Byte = CType(dtrDataRow(setDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Button_Number, False)), Byte)
+                Dim buttonNumber As Byte = 1
+                If Not dtrDataRow(setDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Button_Number, False)) Is DBNull.Value Then buttonNumber = CType(dtrDataRow(setDeviceTable.Fn(SwitchSync_EWSD_SetDevice.Fields.Button_Number, False)), Byte)
                 ' Only secondary buttons check the DN. A number missing from the switch's dialing
                 ' plan stops the import, and one not yet assigned in CAIRS lets the user leave
                 ' first.
