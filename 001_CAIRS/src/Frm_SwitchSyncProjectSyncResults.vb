@@ -150,6 +150,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
         ' A controller replaced by a reload is disposed in the Load methods. If it is still
         ' queued, it is dequeued and dropped here instead of being worked on.
         If (c.IsDisposed) Then
+            ProcessLoadDropdownsAsync()
             Return
         End If
 
@@ -267,6 +268,14 @@ Public Class Frm_SwitchSyncProjectSyncResults
         End If
     End Sub
 
+    Private Sub AppendStatusNote(ByVal note As String)
+        If (stbFormStatus.InvokeRequired) Then
+            Invoke(New set_stbFormStatusTextHandler(AddressOf AppendStatusNote), New Object() {note})
+        ElseIf (Not stbFormStatus.Text.Contains(note)) Then
+            stbFormStatus.Text &= note
+        End If
+    End Sub
+
     ''' <summary>
     ''' Called both on the UI thread and every 60 seconds from the polling thread, so every UI
     ''' change below goes through an Invoke helper. A ReturnValue of True means a sync is in
@@ -305,10 +314,10 @@ Public Class Frm_SwitchSyncProjectSyncResults
             'Sync in Progress Message
             '======================================================================================
             Try
-                ' This write is not marshalled through Invoke. The Try keeps a failure here from
-                ' skipping the polling logic below.
-                stbFormStatus.Text += Space(5) & ":" & Space(5) & "Currently Processing...(If the status has not been updated for a long period of time, click Sync All Records again.)"
-            Catch ex As Exception
+                ' This write is marshalled through Invoke and adds the note only once. The Try keeps
+                ' a closed form from skipping the polling logic below.
+                AppendStatusNote(Space(5) & ":" & Space(5) & "Currently Processing...(If the status has not been updated for a long period of time, click Sync All Records again.)")
+            Catch ioe As InvalidOperationException
 
             End Try
             ' m_TrueSyncFinished blocks a new polling thread once FinishedSync has run or the form
@@ -688,7 +697,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
                     ' Clearing the flag ends the current polling loop at its next check.
                     m_syncing = False
                     If (m_syncThread IsNot Nothing) Then
-                        If (m_syncThread.ThreadState = ThreadState.Running) Then
+                        If (m_syncThread.IsAlive) Then
                             m_syncThread.Abort()
                         End If
                     End If
@@ -812,7 +821,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
                 Else
                     m_syncing = False
                     If (m_syncThread IsNot Nothing) Then
-                        If (m_syncThread.ThreadState = ThreadState.Running) Then
+                        If (m_syncThread.IsAlive) Then
                             m_syncThread.Abort()
                         End If
                     End If
@@ -1114,10 +1123,10 @@ Public Class Frm_SwitchSyncProjectSyncResults
             ' The first load for a column adds a copy of the table, and later loads merge into the
             ' existing one. A ConstraintException from either is ignored, which leaves whatever
             ' rows were already there.
-            If (Not (resultsView.Table.DataSet.Tables.Contains(dtDropDownTable.TableName))) Then
-                resultsView.Table.DataSet.Tables.Add(dtDropDownTable.Copy)
+            If (Not (resultsView.Table.DataSet.Tables.Contains(dtDistinctDropDownTable.TableName))) Then
+                resultsView.Table.DataSet.Tables.Add(dtDistinctDropDownTable.Copy)
             Else
-                resultsView.Table.DataSet.Tables(dtDropDownTable.TableName).Merge(dtDropDownTable)
+                resultsView.Table.DataSet.Tables(dtDistinctDropDownTable.TableName).Merge(dtDistinctDropDownTable)
             End If
         Catch ex As Data.ConstraintException
             'do nothing.  Trying to reduce time by not looking to see if adding will throw a fit.  
@@ -1163,6 +1172,7 @@ Public Class Frm_SwitchSyncProjectSyncResults
 
         Catch ex As Exception
             DisplayMessage.ShowErrorForm(Me, ex)
+            ProcessLoadDropdownsAsync()
         End Try
     End Sub
 
