@@ -81,8 +81,6 @@ Public Class Frm_SwitchSyncRecurrence
     ''' Saves form -> modstate -> DS -> DB
     ''' </summary>
     Public Function SaveSchedule() As Boolean
-        ' enables the remove recurrence button
-        cmdRemove.Enabled = True
         If radIntervalMonthly.Checked Then
             ' formats monthly recurrence into integer
             If radMonthlyDay.Checked Then
@@ -150,9 +148,11 @@ Public Class Frm_SwitchSyncRecurrence
         If Not transfer Then
             Return False
         End If
+        ' enables the remove recurrence button
+        cmdRemove.Enabled = True
 
         ' Reloads with a grid rebuild so the grid shows the saved NextDateTime. The rebuild
-        ' selects grid row 0.
+        ' selects the grid row at m_ScheduleRow.
         LoadSwitchSyncInfo(False)
         Return True
     End Function
@@ -365,9 +365,9 @@ Public Class Frm_SwitchSyncRecurrence
             Me.ugridScheduleData.DataSource = m_dsScheduleData.Tables(ssSchedule.TableName)
             Me.grdScheduleData.InitControl(m_dsScheduleData, False, 0, True)
 
-            ' Selecting row 0 here does not change m_ScheduleRow. That value only changes in
-            ' GridClick.
-            Me.grdScheduleData.UltraGrid.Rows(0).Selected = True
+            ' Selects the row at m_ScheduleRow so the grid matches the edited row. That value
+            ' only changes in GridClick.
+            Me.grdScheduleData.UltraGrid.Rows.GetRowWithListIndex(m_ScheduleRow).Selected = True
 
             ' The SyncName column is widened to 200 after binding because InitControl sets the
             ' layout.
