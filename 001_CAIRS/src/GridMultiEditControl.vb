@@ -290,7 +290,7 @@ Public Class GridMultiEditControl
     Private Sub ChangeEditAllGroupCaption()
         ' Keep the "more than one" threshold the same as in amcEditAll_GridAfterCellUpdate, so the
         ' title matches which rows an edit will reach.
-        If grdMain.DataInitialized = False Then
+        If Me.DataInitialized = False Then
             grpEditAll.Text = Me.EditAllCaption
         Else
             If m_ultraGrid.Selected.Rows.Count > 1 Then
