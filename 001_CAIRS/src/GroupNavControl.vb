@@ -305,8 +305,8 @@ Public Class GroupNavControl
 
     ''' <summary>Returns true if form has been opened successfully.</summary>
     Friend Function OpenFormFromMenu(ByVal menuItem As Unique.Utilities.Menu.MenuItem, Optional ByVal openSubMenuOnly As Boolean = False, Optional ByVal isLogHistory As Boolean = True) As Boolean
-        ' The key is read before a favorite is unwrapped, so the privilege check and error cleanup
-        ' use the original item's key. initMenu keeps the unwrapped item for the form path.
+        ' The key is read before a favorite is unwrapped, so the privilege check uses the original
+        ' item's key. initMenu keeps the unwrapped item for the form path.
         Dim menuKey As String = menuItem.Key
         Dim initMenu = menuItem
         Dim possibleFavoriteCollection = TryCast(menuItem, Unique.Utilities.Menu.FavoriteMenuItem)
@@ -342,7 +342,7 @@ Public Class GroupNavControl
 
         Catch ex As Exception
             ' A failed open drops the cached form, so the next attempt creates a new one.
-            If menuKey <> String.Empty AndAlso m_frmHashTable.Contains(menuKey) Then m_frmHashTable.Remove(menuKey)
+            If menuItem IsNot Nothing AndAlso menuItem.Key <> String.Empty AndAlso m_frmHashTable.Contains(menuItem.Key) Then m_frmHashTable.Remove(menuItem.Key)
             DisplayMessage.ShowErrorForm(Me.FindForm, New Exception("Failed to load menu:  " & ex.Message, ex), Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
             Return False
         Finally
