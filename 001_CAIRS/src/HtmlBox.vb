@@ -5,7 +5,7 @@ Imports Microsoft.ExceptionMessageBox
 Public Class HtmlBox
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
-        Me.SaveFileDialog1.FileName = Regex.Replace(Me.Text, "[" & New String(Path.GetInvalidFileNameChars()) & "]", "")
+        Me.SaveFileDialog1.FileName = Regex.Replace(Me.Text, "[" & Regex.Escape(New String(Path.GetInvalidFileNameChars())) & "]", "")
         If Me.SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             File.WriteAllText(Me.SaveFileDialog1.FileName, Me.WebBrowser1.DocumentText)
         End If
