@@ -184,12 +184,12 @@ Namespace ImportExternalData
         End Function
 
         ''' <summary>
-        ''' Only the columns named in dv.Sort are shown, each comma-separated part used as a column
-        ''' name. For example, "Code,Name" gives two columns.
+        ''' Only the columns named in dv.Sort are shown, each comma-separated part, trimmed and
+        ''' without ASC or DESC, used as a column name. For example, "Code,Name DESC" gives two columns.
         ''' </summary>
         Private Function GetDVHtml(ByVal dv As DataView) As String
             Dim sb As New StringBuilder
-            Dim lstSortKeys As String() = dv.Sort.Split(","c)
+            Dim lstSortKeys As String() = GetSortColumns(dv.Sort)
             sb.AppendLine("<TABLE>")
             sb.AppendLine("<TR>")
             For Each sk As String In lstSortKeys
@@ -237,6 +237,18 @@ Namespace ImportExternalData
             sb.Insert(0, "<TABLE>")
             sb.AppendLine("</TABLE>")
             Return sb.ToString()
+        End Function
+
+        Private Function GetSortColumns(ByVal sort As String) As String()
+            Dim lst As New List(Of String)
+            For Each part As String In sort.Split(","c)
+                Dim name As String = part.Trim()
+                If name.EndsWith(" ASC", StringComparison.OrdinalIgnoreCase) OrElse name.EndsWith(" DESC", StringComparison.OrdinalIgnoreCase) Then
+                    name = name.Substring(0, name.LastIndexOf(" "c)).Trim()
+                End If
+                If name.Length > 0 Then lst.Add(name)
+            Next
+            Return lst.ToArray()
         End Function
 
         Private Function GetLstHtml(ByVal lst As IEnumerable(Of String)) As String
