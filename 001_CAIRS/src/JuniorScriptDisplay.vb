@@ -101,10 +101,12 @@ Public Class JuniorScriptDisplay
                     For j As Integer = 0 To cb.Rows.Count - 1
                         Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = cb.Rows(j)
                         r.Cells("Value").ValueList = sc.Item(i).Fields.Item(j).ValueList
-                        ' The drop-down-list style is only ever set here, never cleared, so a
-                        ' field that stops requiring the list keeps it until the rows are rebuilt.
+                        ' The drop-down-list style is set or cleared here to follow the field's
+                        ' current setting.
                         If sc.Item(i).Fields.Item(j).AlwaysPickFromList Then
                             r.Cells("Value").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
+                        Else
+                            r.Cells("Value").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Default
                         End If
 
                         r.Hidden = Not sc.Item(i).Fields.Item(j).Visible
@@ -121,13 +123,16 @@ Public Class JuniorScriptDisplay
             Return Me.UltraGrid1.DataSource
         End Get
         Set(ByVal value As Object)
+            If TypeOf Me.UltraGrid1.DataSource Is CAIRS.JuniorScripts.ScriptCollection Then
+                RemoveHandler DirectCast(Me.UltraGrid1.DataSource, CAIRS.JuniorScripts.ScriptCollection).VisibleRowsChanged, AddressOf SetRowVisibility
+            End If
             ' The grid must be bound first, because the row setup below walks the rows created by
             ' binding.
             Me.UltraGrid1.DataSource = value
             If TypeOf value Is CAIRS.JuniorScripts.ScriptCollection Then
                 SetupValueList()
                 SetupDisplay()
-                ' A handler is added on every assignment of a collection.
+                ' A handler is added on every assignment of a collection; the previous one is removed first.
                 AddHandler DirectCast(value, CAIRS.JuniorScripts.ScriptCollection).VisibleRowsChanged, AddressOf SetRowVisibility
             End If
         End Set
