@@ -168,7 +168,7 @@ Public Class LastAnalogAppearanceManager
         End If
         Dim featureString As String = ""
         Dim featHelper As SwitchFeatureConvert = New SwitchFeatureConvert(m_lastConfSet)
-        featureString = featHelper.ConvertFeaturesForButton(m_lastConfSet.PrimaryKey, 0, 0, SwitchFeatureConvert.ConversionType.HybridToStandard)
+        featureString = featHelper.ConvertFeaturesForButton(primaryKey, 0, 0, SwitchFeatureConvert.ConversionType.HybridToStandard)
 
         Return featureString
     End Function
