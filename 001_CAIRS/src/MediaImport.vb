@@ -132,9 +132,10 @@ Public Class MediaImport
         Dim ctyp_model As New ModelState("UCE_CallTypes.LIST")
 
         Try
-            WinController.TransferControl(ctyp_model)
+            If Not WinController.TransferControl(ctyp_model) Then Exit Sub
         Catch ex As Exception
-
+            DisplayMessage.ShowMessage(ex.ToString, MsgBoxStyle.OkOnly, Nothing)
+            Exit Sub
         End Try
         ' TransferControl leaves the result under "DataSet", and its first table holds the call
         ' types.
